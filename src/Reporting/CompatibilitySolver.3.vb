@@ -1,0 +1,156 @@
+Namespace Reporting
+    Partial Friend NotInheritable Class CompatibilitySolver
+
+        Private Sub Solve()
+            If Prefix = StringTable.ReadString(28406) & _messages(52) Then
+                If Sample < 1 Then
+                    _errorMessage = _messages(56)
+                    Exit Sub
+                End If
+                Prefix = ""
+                For _rowIndex = 1 To Sample
+                    Prefix = Prefix & Chr(_rowIndex + 64) & StringTable.ReadString(37484)
+                Next
+            ElseIf Prefix = StringTable.ReadString(20632) & _messages(52) Then
+                If Sample < 2 Then
+                    _errorMessage = _messages(57)
+                    Exit Sub
+                End If
+                Prefix = ""
+                For _rowIndex = 1 To Sample - 1
+                    For Height = _rowIndex + 1 To Sample
+                        Prefix = Prefix & Chr(_rowIndex + 64) & Chr(Height + 64) & StringTable.ReadString(37484)
+                    Next
+                Next
+            ElseIf Prefix = StringTable.ReadString(20638) & _messages(52) Then
+                If Sample < 3 Then
+                    _errorMessage = _messages(58)
+                    Exit Sub
+                End If
+                Prefix = ""
+                For _rowIndex = 1 To Sample - 2
+                    For Height = _rowIndex + 1 To Sample - 1
+                        For Checks = Height + 1 To Sample
+                            Prefix = Prefix & Chr(_rowIndex + 64) & Chr(Height + 64) & Chr(Checks + 64) & StringTable.ReadString(37484)
+                        Next
+                    Next
+                Next
+            ElseIf Prefix = StringTable.ReadString(28409) & _messages(52) Then
+                Prefix = ""
+                If Sample < 4 Then
+                    _errorMessage = _messages(59)
+                    Exit Sub
+                End If
+                For _rowIndex = 1 To Sample - 3
+                    For Height = _rowIndex + 1 To Sample - 2
+                        For Checks = Height + 1 To Sample - 1
+                            For MaxDepth = Checks + 1 To Sample
+                                Prefix = Prefix & Chr(_rowIndex + 64) & Chr(Height + 64) & Chr(Checks + 64) & Chr(MaxDepth + 64) & StringTable.ReadString(37484)
+                            Next
+                        Next
+                    Next
+                Next
+            End If
+            If Right(Prefix, 1) = StringTable.ReadString(37484) Then
+                Prefix = Left(Prefix, Len(Prefix) - 1)
+            End If
+            Alignment = 0
+            Digits = Len(Prefix)
+            Height = 0
+            ' Separators are counted only between the first and last characters, so terms =
+            ' separators + 1. Two inner separators give a Column of 3.
+            For _rowIndex = 2 To Digits - 1
+                If Mid(Prefix, _rowIndex, 1) = StringTable.ReadString(37484) Then
+                    Height = Height + 1
+                End If
+            Next
+            Column = Height + 1
+            ' Index 0 stays unused, and terms fill 1 to Column.
+            ReDim Strings(Column)
+            Height = 1
+            ' This is the highest letter allowed. Sample 4 gives "D", and Chr(n + 64) maps 1 to
+            ' "A".
+            Notes = Chr(64 + Sample)
+            For _rowIndex = 1 To Digits
+                Tag = Mid(Prefix, _rowIndex, 1)
+                If Tag = StringTable.ReadString(37484) Then
+                    Height = Height + 1
+                ElseIf Tag >= StringTable.ReadString(2962) And Tag <= Notes Then
+                    Strings(Height) = Strings(Height) & Tag
+                Else
+                    ' Alignment 1 means an unexpected character was found. Any character outside
+                    ' the range that is not a separator stops the parse.
+                    Alignment = 1
+                    Exit Sub
+                End If
+            Next
+            ' Sorting each term's letters makes equal letter sets compare the same.
+            If Passes <> 0 Then
+                For _rowIndex = 1 To Column
+                    Strings(_rowIndex) = Trim(Strings(_rowIndex))
+                    ArraySorter.SortStringChars(Strings(_rowIndex))
+                Next
+            End If
+            ' Any term whose letters all occur in another term sets Alignment to 2. Two identical
+            ' terms also trip this, and so does an empty term, because zero of zero letters counts
+            ' as a full match.
+            If Passes <> 0 Then
+                For _rowIndex = 1 To Column
+                    If _rowIndex Mod 8 = 0 Then
+                        ' Polls every eighth row because the pairwise check grows with Column
+                        ' squared.
+                        ChartHelpers.PollForCancel()
+                    End If
+                    For Height = 1 To Column
+                        If _rowIndex <> Height Then
+                            Digits = Len(Strings(Height))
+                            Marks = 0
+                            For Checks = 1 To Digits
+                                If InStr(Strings(_rowIndex), Mid(Strings(Height), Checks, 1), CompareMethod.Binary) > 0 Then
+                                    Marks = Marks + 1
+                                End If
+                            Next
+                            If Marks = Digits Then
+                                Alignment = 2
+                                Exit Sub
+                            End If
+                        End If
+                    Next
+                Next
+            End If
+
+            ' ReDim clears every mark before this pass.
+            ReDim Markers(Bolt)
+            For _rowIndex = 1 To Column
+                ' A key is marked when every one of its letters occurs in at least one requested
+                ' term. The Exit For leaves Marks below Digits, so the key stays unmarked.
+                For Height = 1 To Weld
+                    Digits = Len(Keys(Height))
+                    Marks = 0
+                    For Checks = 1 To Digits
+                        If InStr(Strings(_rowIndex), Mid(Keys(Height), Checks, 1), CompareMethod.Binary) <= 0 Then
+                            Exit For
+                        End If
+                        Marks = Marks + 1
+                    Next
+                    If Marks = Digits Then
+                        Markers(Height) = 1
+                    End If
+                Next
+            Next
+            ' The result starts from Misses - 1, and each marked key's band is subtracted. For
+            ' example, Misses 16 with three marked bands of 1 each gives 12.
+            Bands(Bolt) = Misses - 1
+            For Height = 1 To Weld
+                If Markers(Height) = 1 Then
+                    Bands(Bolt) = Bands(Bolt) - Bands(Height)
+                End If
+            Next
+            ' Slots 0 and Bolt are always marked, whatever the match found.
+            Markers(0) = 1
+            Markers(Bolt) = 1
+
+        End Sub
+
+    End Class
+End Namespace

@@ -1,0 +1,298 @@
+Namespace Reporting
+Partial Friend NotInheritable Class CompatibilitySolver
+    Private Sub ProcessNotes()
+        Prefix = Suffix
+        StyleMapper.AppendLine(_panel.RichTextBox_Notes, _messages(36) & StringTable.ReadString(50523) & Prefix)
+        Flag = Misses
+        Column = 0
+        ListSamples.RemoveAllOccurrences(Prefix, StringTable.ReadString(50523))
+        Prefix = UCase(Prefix)
+        Solve()
+        If Alignment = 1 Then
+            _errorMessage = _messages(60) & StringTable.ReadString(50523) & Tag & StringTable.ReadString(50523) & _messages(61)
+        ElseIf Alignment = 2 Then
+            _errorMessage = _messages(62) & StringTable.ReadString(50523) & Strings(Height) & StringTable.ReadString(50523) & _messages(63) & StringTable.ReadString(50523) & Strings(_rowIndex)
+        End If
+        ' Arrays are allocated only after Solve reports no error.
+        If Len(_errorMessage) > 0 Then Exit Sub
+        Grid = New Integer(Sample, Column) {}
+        For _rowIndex = 1 To Column
+            Digits = Len(Strings(_rowIndex))
+            If Digits > 0 Then
+                For Height = 1 To Digits
+                    ' Letters map to variable numbers, with "A" as 1 and "B" as 2. Characters past
+                    ' position Sample are dropped.
+                    Checks = Asc(Mid(Strings(_rowIndex), Height, 1)) - 64
+                    If Height <= Sample Then Grid(Height, _rowIndex) = Checks
+                Next Height
+            End If
+        Next _rowIndex
+
+        Plate = Column * Misses + Column
+        Reactions = New Double(Plate) {}
+        Coefficients = New Double(Flag) {}
+        Deflections = New Double(Cycle) {}
+
+        Lengths = New Integer(Column) {}
+        Ids = New Integer(Sample) {}
+        Flags = New Integer(Sample) {}
+
+        Basis = 0
+        Quantity = 0
+
+        Call NormalizeExpectedCounts()
+        'Compute Pi
+
+        Call ComputeGoodnessOfFit()
+        'Compute the X-Squared and G-Squared
+
+        Curves(Tier) = Torque 'CS
+        Stiffness(Tier) = Limit 'G
+        If Prefix > StringTable.ReadString(50523) Then
+            Aliases(Tier) = Prefix
+        Else
+            Aliases(Tier) = _messages(54)
+        End If
+        Tiers(Tier) = Bands(Bolt)
+
+
+    End Sub
+
+    Private Sub ComputeGoodnessOfFit()
+
+
+        '   Computes the X-Squared and the G-Squared.
+
+        Limit = 0
+        Torque = 0
+
+        For _rowIndex = 1 To Misses
+            ' Torque is the Pearson X-squared sum of (observed - expected)^2 / expected, and Limit
+            ' is the G-squared sum of observed * ln(observed / expected), doubled below.
+            Torque = Torque + (Profiles(_rowIndex) - Ratios(_rowIndex)) ^ 2.0# / Ratios(_rowIndex)
+            Limit = Limit + Profiles(_rowIndex) * Math.Log(Profiles(_rowIndex) / Ratios(_rowIndex))
+        Next _rowIndex
+
+        Limit = Limit * 2.0#
+
+    End Sub
+
+    Private Sub NormalizeExpectedCounts()
+
+
+        ' Compute the solutions for Newton-Raphson iterations
+        ' to maximize log likelihood function.
+
+        If Sample <= 0 Then
+            Basis = 4
+            Exit Sub
+        End If
+
+        If Cycle <= 0 Then
+            Basis = 4
+            Exit Sub
+        End If
+
+        ChartHelpers.PollForCancel()
+
+
+        ' Compute Sum of the products of levels
+        Bin = 1
+        For Height = 1 To Sample
+            If Weights(Height) <= 0 Then
+                Basis = 4
+                Exit Sub
+            Else
+                ' Bin is the full cell count. Weights 2, 3 and 4 give 24 cells, which must not
+                ' exceed Misses.
+                Bin = Bin * Weights(Height)
+            End If
+        Next Height
+
+
+        If Bin > Misses Then
+            Basis = 2
+            Exit Sub
+        End If
+
+
+        Shear = 0
+        Eccentricity = 0
+
+
+        ' Adjust the Lambda Vector Ted
+        ' Get Sum of the Lambdas and Sum of Ted
+        For _rowIndex = 1 To Bin
+            If Profiles(_rowIndex) < 0.0# Or Ratios(_rowIndex) < 0.0# Then
+                Basis = 4
+                Exit Sub
+            End If
+            Shear = Shear + Profiles(_rowIndex)
+            Eccentricity = Eccentricity + Ratios(_rowIndex)
+        Next _rowIndex
+
+        If Eccentricity = 0.0# Then
+            Basis = 4
+            Exit Sub
+        End If
+
+
+        ' The ratio of the totals rescales every Ratios entry so that its sum matches Profiles. A
+        ' Profiles total of 100 over a Ratios total of 50 doubles each entry.
+        Shear = Shear / Eccentricity
+
+        For _rowIndex = 1 To Bin
+            Ratios(_rowIndex) = Shear * Ratios(_rowIndex)
+        Next _rowIndex
+
+        ' Put combination of variable choices in STAR
+        If Column <= 0 Or Grid(1, 1) = 0 Then Exit Sub
+        Chain = 1
+        For _rowIndex = 1 To Column
+            If Grid(1, _rowIndex) = 0 Then
+                Exit For
+            End If
+
+
+            ' Load configuration of levels in VECY
+            Bin = 1
+
+
+            ' Check cell numbers
+            For Height = 1 To Sample
+                Flags(Height) = 0
+            Next Height
+
+            For Height = 1 To Sample
+                Checks = Grid(Height, _rowIndex)
+                If Checks = 0 Then
+                    Exit For
+                End If
+
+                If Checks < 0 Or Checks > Sample Then
+                    Basis = 1
+                    Exit Sub
+                End If
+                ' A variable may appear only once in a term. Flags is cleared for every term, so
+                ' repeats across terms are allowed.
+                If Flags(Checks) <> 0 Then
+                    Basis = 1
+                    Exit Sub
+                End If
+                Flags(Checks) = -1
+                Bin = Bin * Weights(Checks)
+            Next Height
+            If Bin > Flag Then
+                Basis = 2
+                Exit Sub
+            End If
+
+            ' Lengths holds each term's 1-based start offset in Reactions. With level products of
+            ' 6 and then 4, the terms start at 1 and 7, and Chain ends at 11.
+            Lengths(_rowIndex) = Chain
+            Chain = Chain + Bin
+        Next _rowIndex
+
+        'Put combinations of design variables in VARS
+        Span = _rowIndex - 1
+        ' Span is the number of terms read: Exit For leaves _rowIndex on the first empty column,
+        ' and a full loop leaves it at Column + 1.
+        If Chain > Plate + 1 Then
+            Basis = 2
+            Exit Sub
+        End If
+
+        For _rowIndex = 1 To Span
+            For Height = 1 To Sample
+                Ids(Height) = Grid(Height, _rowIndex)
+            Next Height
+            AccumulateTerms(Sample, Profiles, Reactions, Lengths(_rowIndex), Misses, Plate, Weights, Ids)
+        Next _rowIndex
+
+        ChartHelpers.PollForCancel()
+
+        For Checks = 1 To Cycle
+            Axial = 0
+            For _rowIndex = 1 To Span
+                For Height = 1 To Sample
+                    Ids(Height) = Grid(Height, _rowIndex)
+                Next Height
+                AccumulateTerms(Sample, Ratios, Coefficients, 1, Misses, Flag, Weights, Ids)
+                ComputeCorrectionTerms(Sample, Ratios, Coefficients, Reactions, Lengths(_rowIndex), Misses, Flag, Plate, Weights, Ids, Axial)
+            Next _rowIndex
+            Deflections(Checks) = Axial
+            ' Iteration stops at the first pass whose accumulated Axial falls below Ratio, and
+            ' Quantity records that pass number.
+            If Axial < Ratio Then
+                Quantity = Checks
+                Exit Sub
+            End If
+
+        Next Checks
+        ' Running out of passes is reported with Basis 3 only when more than one pass was allowed.
+        If Cycle <= 1 Then
+            Quantity = 1
+        Else
+            Basis = 3
+            Quantity = Cycle
+        End If
+    End Sub
+
+
+    Private Sub InitializeTableState()
+
+        'Compute tables of AC, UH, CS and PC.
+
+        Beam = 1
+        ' [Step] is capped at 4, so Mode peaks at 9 (five fitted models plus four differences) and
+        ' stays within the arrays sized 10.
+        If Sample <= 4 Then
+            [Step] = Sample
+        Else
+            [Step] = 4
+        End If
+        Tier = 0
+        Mode = 0
+
+        ReDim Names(10)
+        ReDim Heights(10)
+        ReDim Moments(10)
+        ReDim Indices(10)
+
+        For Repeat = 0 To [Step]
+            Suffix = Chr(Repeat + 48) & _messages(52)
+            If Repeat = 0 Then
+                Suffix = StringTable.ReadString(50523)
+                BuildDesign()
+
+                If Len(_errorMessage) > 0 Then Exit Sub
+                BuildSegmentTable()
+            Else
+                ComputeDistribution()
+                If Len(_errorMessage) > 0 Then Exit Sub
+            End If
+
+            Mode = Mode + 1
+            ProcessNotes()
+
+            If Len(_errorMessage) > 0 Then Exit Sub
+            Heights(Mode) = Stiffness(0)
+            Moments(Mode) = Curves(0)
+            Indices(Mode) = Tiers(0)
+            Names(Mode) = Chr(Repeat + 49) & _messages(64)
+        Next Repeat
+
+        For Repeat = 1 To [Step]
+            Mode = Mode + 1
+            ' Each difference row compares model Repeat with the next higher-order model.
+            Heights(Mode) = Heights(Repeat) - Heights(Repeat + 1)
+            Moments(Mode) = Moments(Repeat) - Moments(Repeat + 1)
+            Indices(Mode) = Indices(Repeat) - Indices(Repeat + 1)
+            Names(Mode) = Chr(Repeat + 48) & _messages(65)
+        Next Repeat
+
+        Index = 1
+
+    End Sub
+End Class
+End Namespace

@@ -1,0 +1,178 @@
+Namespace Reporting
+Partial Friend NotInheritable Class CompatibilitySolver
+
+    Private Sub SolveCompatibility()
+
+        Call ResetNotes()
+        Beam = 1
+        If Sample < 4 Then Bay = Sample Else Bay = 4
+        ReDim Areas(Strand), Faces(Strand), Groups(Strand), Pressures(Strand), Angles(Strand), Locations(Strand), Codes(Strand), Thicknesses(Strand), Headers(Strand)
+
+        Tier = 0 : Suffix = Format : Call BuildDesign() : If Len(_errorMessage) > 0 Then Return
+
+        Call BuildSegmentTable() : Tick = 1 : Bucket = 0 : Call ProcessNotes() : If Len(_errorMessage) > 0 Then Return
+
+        Description = Prefix
+        Pitch = Column
+
+        Dim terms(Pitch) As String
+        Dim termCodes(Pitch) As Integer
+        For Run = 1 To Pitch
+            ' Cancel is polled every 8 terms to keep the UI responsive without polling on every
+            ' step.
+            If Run Mod 8 = 0 Then ChartHelpers.PollForCancel()
+            terms(Run) = Strings(Run)
+            For Height = 1 To Weld
+                If terms(Run) = Keys(Height) Then termCodes(Run) = Height : Exit For
+            Next Height
+        Next Run
+        ChartHelpers.PollForCancel()
+
+        Areas(1) = 0.0R : Thicknesses(1) = Stiffness(0) : Faces(1) = Tiers(0) : Codes(1) = Aliases(0)
+        Precision = 1 : Locations(1) = 1 : Headers(1) = _messages(70)
+        ' The first row is the starting model, with its own fit probability and no change.
+        Pressures(1) = 1 - DistributionFunctions.ChiSquareCdf(Thicknesses(Tick), Faces(Tick))
+        Angles(1) = 0.0R
+        Call WriteHeader()
+        Call WriteGroupRow()
+
+        Description = Aliases(0)
+        ' This snapshot is taken per pass and refreshed after each accepted removal.
+        Dim savedMarkers(Weld) As Integer
+        For _rowIndex = 1 To Weld
+            savedMarkers(_rowIndex) = Markers(_rowIndex)
+        Next _rowIndex
+        Passes = 0
+
+        Do
+            Girder = 0
+            For Iterations = 1 To Pitch
+                If Iterations Mod 8 = 0 Then ChartHelpers.PollForCancel()
+                Segments = 0
+                For Run = 1 To Pitch
+                    If Run <> Iterations Then
+                        If Segments = 0 Then
+                            Suffix = terms(Run) : Segments = 1
+                        Else
+                            Suffix = Suffix & StringTable.ReadString(37484) & terms(Run)
+                        End If
+                    End If
+                Next Run
+
+                For Height = 1 To Weld
+                    ' Markers are restored from the snapshot before each candidate, so every
+                    ' removal is tested against the same model. Only indices up to the match are
+                    ' restored, but that covers every index the loops below read or clear.
+                    Markers(Height) = savedMarkers(Height)
+                    If terms(Iterations) = Keys(Height) Then
+                        Threshold = Height : Markers(Height) = 0 : Exit For
+                    End If
+                Next Height
+
+                ' Key indices act as bit sets, so Height is a sub-term of the dropped term when
+                ' (Height And Threshold) = Height; for example, 3 (binary 011) lies inside 7
+                ' (binary 111).
+                For Height = Weld To 1 Step -1
+                    If Markers(Height) = 1 AndAlso (Height And Threshold) = Height Then
+                        FlangeCount = 0
+                        For Run = 1 To Pitch
+                            ' A marked sub-term is added back only when no remaining term contains
+                            ' it; otherwise the model would lose a lower-order term that hierarchy
+                            ' still requires.
+                            If Run <> Iterations AndAlso (termCodes(Run) And Height) = Height Then
+                                FlangeCount = 1 : Exit For
+                            End If
+                        Next Run
+                        If FlangeCount = 0 Then
+                            If Segments = 0 Then
+                                Segments = 1 : Suffix = Keys(Height)
+                            Else
+                                Suffix = Suffix & StringTable.ReadString(37484) & Keys(Height)
+                            End If
+                            ' Lower sub-terms of a term just added back are unmarked, so they are
+                            ' not listed a second time.
+                            For _rowIndex = 1 To Height - 1
+                                If Markers(_rowIndex) = 1 AndAlso (Height And _rowIndex) = _rowIndex Then Markers(_rowIndex) = 0
+                            Next _rowIndex
+                        End If
+                    End If
+                Next Height
+
+                Call ComputeDistribution() : If Len(_errorMessage) > 0 Then Return
+                Bucket = 1 : Call ProcessNotes() : If Len(_errorMessage) > 0 Then Return
+
+                Tick = Tick + 1
+                Locations(Tick) = Precision
+                Headers(Tick) = terms(Iterations)
+                Codes(Tick) = Suffix
+                Thicknesses(Tick) = Stiffness(0)
+                Faces(Tick) = Tiers(0)
+                ' This is the change in degrees of freedom relative to the current base row; for
+                ' example, a base with 2 df and a candidate with 5 df gives 3.
+                Groups(Tick) = Tiers(0) - Faces(Precision)
+                Areas(Tick) = Math.Abs(Stiffness(0) - Thicknesses(Precision))
+                Pressures(Tick) = 1 - DistributionFunctions.ChiSquareCdf(Thicknesses(Tick), Faces(Tick))
+                Angles(Tick) = 1 - DistributionFunctions.ChiSquareCdf(Areas(Tick), Groups(Tick))
+                ' A removal is admissible only if the reduced model still fits above Depth and the
+                ' chi-square actually changes; among admissible rows, the one with the highest fit
+                ' probability wins.
+                If Pressures(Tick) > Depth And Areas(Tick) > 0.0R Then
+                    Girder = Girder + 1
+                    If Girder = 1 Then
+                        [Yield] = Pressures(Tick) : Total = Tick
+                    ElseIf Pressures(Tick) > [Yield] Then
+                        Total = Tick : [Yield] = Pressures(Tick)
+                    End If
+                End If
+                Call WriteGroupRow()
+                ' The row arrays hold Strand entries, so the search stops once the table is full.
+                If Tick = Strand Then
+                    _errorMessage = _messages(49) & Strand
+                    Return
+                End If
+            Next Iterations
+
+            ' With no admissible removal, the current model is final.
+            If Girder <= 0 Then Exit Do
+
+            ' The chosen row becomes the base that later rows are compared against, and the term
+            ' list is rebuilt from its fit.
+            Precision = Total
+            Suffix = Codes(Total)
+            Call ComputeDistribution() : If Len(_errorMessage) > 0 Then Return
+            Call ProcessNotes() : If Len(_errorMessage) > 0 Then Return
+
+            Description = Suffix
+            Pitch = Column
+            ReDim terms(Pitch)
+            ReDim termCodes(Pitch)
+            For Run = 1 To Pitch
+                terms(Run) = Strings(Run)
+                For Height = 1 To Weld
+                    If terms(Run) = Keys(Height) Then termCodes(Run) = Height : Exit For
+                Next Height
+            Next Run
+            ReDim savedMarkers(Weld)
+            For _rowIndex = 1 To Weld
+                savedMarkers(_rowIndex) = Markers(_rowIndex)
+            Next _rowIndex
+        Loop
+
+        ' The final table covers all rows computed, with the chosen row as the current one.
+        Strand = Tick
+        Tick = Total
+        Call AutoReportModule.ApplyHeaderItems(_messages(48) & StringTable.ReadString(50523) & Codes(Total), 0, ElementKind, 2, True, True, "", StringTable.ReadString(50523), 0)
+
+        Locations(Total) = Total
+        Call WriteGroupRow()
+        Cutoff = 1
+
+        Dim widths(1) As Integer : widths(0) = 6 : widths(1) = 10
+        AutoReportModule.SetColumnJustifications(widths, MatrixPrintHelpers.Defaults.Left, ElementKind)
+
+        AutoReportModule.ApplyKeepTogetherLayout(ElementKind, MatrixPrintHelpers.Defaults.Center, False, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double, 1, 0.25, 0.5, 1, 0.5, 0.5, 0.5, 0.5, 0.25, 0.25, 0.25, 0.5, 0.5)
+
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,153 @@
+Option Strict Off
+Option Explicit On
+Namespace Reporting
+	Partial Friend NotInheritable Class CompatibilitySolver
+
+		Private Sub ComputeDistribution2()
+			'This is the binomial expansion
+
+			Dim termCounts() As Integer
+			Beam = 1
+
+			'Determine the number of terms that are not identically zero.
+
+			If Sample < 3 Then
+				Minimum = Sample
+			Else
+				Minimum = 3
+			End If
+
+			' Index 0 is never filled; entries start at 1. With Sample 4 and counts 4, 6, 4,
+			' Profile is 4 + 14 = 18, enough for the Minimum + 1 base entries plus every expanded
+			' term.
+			ReDim termCounts(Minimum)
+			Profile = Minimum + 1
+
+			For _rowIndex = 1 To Minimum
+				ComputeBinomial(Sample, _rowIndex, termCounts(_rowIndex))
+				Profile = Profile + termCounts(_rowIndex)
+			Next _rowIndex
+
+			'Initialize the arrays for the expanded equations.
+
+			ReDim Shears(Profile)
+			ReDim Indexes(Profile)
+			ReDim Captions(Profile)
+			ReDim Curvatures(Profile)
+			Tier = 0
+			Ply = 0
+
+			'Take care of the first term, which always occurs.
+
+			For Repeat = 0 To Minimum
+				Suffix = Chr(Repeat + 48) & _messages(52)
+				If Repeat = 0 Then
+					Suffix = StringTable.ReadString(50523)
+					BuildDesign()
+					If Len(_errorMessage) > 0 Then Exit Sub
+					BuildSegmentTable()
+				Else
+					ComputeDistribution()
+					If Len(_errorMessage) > 0 Then Exit Sub
+				End If
+				Ply = Ply + 1
+				ProcessNotes()
+				If Len(_errorMessage) > 0 Then Exit Sub
+				Shears(Ply) = Curves(0)
+				Curvatures(Ply) = Stiffness(0)
+				Indexes(Ply) = Tiers(0)
+				Captions(Ply) = Aliases(0)
+			Next Repeat
+
+			'Now expand the remaining terms and enter them into the arrays.
+
+			For Hits = 1 To Minimum
+				If (Hits Mod 8) = 0 Then ChartHelpers.PollForCancel()
+				For Repeat = 1 To termCounts(Hits)
+					Remark = Captions(Hits + 1)
+					' Captions(Hits + 1) holds fixed-width slices of Hits + 1 characters. For
+					' example, with Hits 2 and Repeat 2, the slice starts at character 4 and is 3
+					' long.
+					Category = Mid(Remark, ((Repeat - 1) * (Hits + 1)) + 1, Hits + 1)
+					Ordinal = InStr(Remark, Category)
+					If Ordinal > 0 Then
+						Suffix = Left(Remark, Ordinal - 1) & Right(Remark, (Len(Remark) - Ordinal) - Len(Category) + 1)
+					Else
+						Suffix = Remark
+					End If
+					If Right(Suffix, 1) = StringTable.ReadString(37484) Then Suffix = Left(Suffix, Len(Suffix) - 1)
+					If Left(Suffix, 1) = StringTable.ReadString(37484) Then Suffix = Right(Suffix, Len(Suffix) - 1)
+					If Right(Category, 1) = StringTable.ReadString(37484) Then Category = Left(Category, Len(Category) - 1)
+					If Left(Category, 1) = StringTable.ReadString(37484) Then Category = Right(Category, Len(Category) - 1)
+					ComputeDistribution()
+					If Len(_errorMessage) > 0 Then Exit Sub
+					Ply = Ply + 1
+					ProcessNotes()
+					If Len(_errorMessage) > 0 Then Exit Sub
+					Captions(Ply) = Category
+					' A term's share is the base value for its order minus the value with the term
+					' removed.
+					Curvatures(Ply) = Stiffness(0) - Curvatures(Hits + 1)
+					Indexes(Ply) = Tiers(0) - Indexes(Hits + 1)
+				Next Repeat
+			Next Hits
+
+			Cell = Ply
+			' If an error exits the loop below, Ply stays 0 and Joint is not set.
+			Ply = 0
+
+			For Repeat = Minimum + 2 To Cell
+				If (Repeat Mod 8) = 0 Then ChartHelpers.PollForCancel()
+				Remark = Captions(Repeat)
+				Slot = Len(Remark)
+				' Only captions of length 1 to 3 set Shears. Any other length leaves that entry at
+				' 0.
+				Select Case Slot
+					Case 1
+						Suffix = Remark
+						ComputeDistribution()
+						If Len(_errorMessage) > 0 Then Exit Sub
+						ProcessNotes()
+						If Len(_errorMessage) > 0 Then Exit Sub
+						Shears(Repeat) = Curvatures(1) - Stiffness(0)
+					Case 2
+						Suffix = Remark
+						ComputeDistribution()
+						If Len(_errorMessage) > 0 Then Exit Sub
+						ProcessNotes()
+						If Len(_errorMessage) > 0 Then Exit Sub
+						Modulus = Stiffness(0)
+						' Uses the same text as the separator trimmed above. The share of a
+						' two-part caption is its value less the value with that separator between
+						' its parts.
+						Suffix = Left(Remark, 1) & StringTable.ReadString(37484) & Right(Remark, 1)
+						ComputeDistribution()
+						If Len(_errorMessage) > 0 Then Exit Sub
+						ProcessNotes()
+						If Len(_errorMessage) > 0 Then Exit Sub
+						Shears(Repeat) = Stiffness(0) - Modulus
+					Case 3
+						Suffix = Remark
+						ComputeDistribution()
+						If Len(_errorMessage) > 0 Then Exit Sub
+						ProcessNotes()
+						If Len(_errorMessage) > 0 Then Exit Sub
+						Modulus = Stiffness(0)
+						Label = Left(Remark, 1)
+						Status = Mid(Remark, 2, 1)
+						Tag = Right(Remark, 1)
+						Suffix = Label & Status & StringTable.ReadString(37484) & Label & Tag & StringTable.ReadString(37484) & Status & Tag
+						ComputeDistribution()
+						If Len(_errorMessage) > 0 Then Exit Sub
+						ProcessNotes()
+						If Len(_errorMessage) > 0 Then Exit Sub
+						Shears(Repeat) = Stiffness(0) - Modulus
+				End Select
+			Next Repeat
+
+			Joint = 1
+			Ply = Cell
+
+		End Sub
+	End Class
+End Namespace

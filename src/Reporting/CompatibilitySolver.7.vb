@@ -1,0 +1,162 @@
+Imports Microsoft.VisualBasic.CompilerServices
+
+Namespace Reporting
+  Partial Friend NotInheritable Class CompatibilitySolver
+
+    Private Cells As Object(,)
+    Private Matrix As Object(,)
+    Private Entries As Object()
+    Private Items As Object()
+
+    ''' <summary>
+    ''' Collects the sorted levels of each factor from the rows that pass the filter, works out
+    ''' level-combination strides, then runs ComputeDistribution.
+    ''' </summary>
+    Private Sub BuildDesign()
+      StyleMapper.AppendLine(_panel.RichTextBox_Notes, _messages(33))
+      ReDim Offsets(0)
+      ReDim Weights(7)
+      ReDim Counts(7)
+      ReDim Pairs(7)
+      ReDim Orders(7)
+      ReDim Cells(0, 0)
+
+      Lane = 20
+      ReDim Matrix(Sample, Lane)
+      ReDim Edges(Sample)
+
+      ' Revision ends as the largest VarNo, so Entries can be indexed by any variable number.
+      Revision = 0
+      For _rowIndex = 1 To Chord
+        If Revision < Values(_rowIndex).VarNo Then Revision = Values(_rowIndex).VarNo
+      Next
+
+      ReDim Entries(Revision)
+      Shift2 = 0
+      ReDim Brackets(Batch)
+      ReDim Spans(Batch)
+
+      For Checks = 1 To Batch
+        ' Every 1000th row polls for cancel and posts the row number to the notes panel.
+        If Checks Mod 1000 = 0 Then
+          ChartHelpers.PollForCancel()
+          StyleMapper.AppendLine(_panel.RichTextBox_Notes, StringTable.ReadString(570508) & Checks)
+        End If
+        If FilterEvaluator.CanShowRow(Checks, True) Then
+          ProcDataHelpers.LoadRowValuesOrBlank(Checks, Chord, Values, Entries, Grade)
+          If Grade = 0 Then
+            ' With a weight column, a row counts when its weight is positive or Load is positive.
+            ' Without one, every row has weight 1 and counts.
+            If Frames > 0 Then
+              Spans(Checks) = CDbl(Entries(Frames))
+              If Spans(Checks) > 0 Or Load > 0 Then
+                Brackets(Checks) = 1
+              End If
+            Else
+              Spans(Checks) = 1
+              Brackets(Checks) = 1
+            End If
+            If Brackets(Checks) = 1 Then
+              Shift2 = Shift2 + 1
+              PatternTables.UpdateFactorsLoop(Sample, Lane, Factors, Weights, Entries, Matrix)
+            End If
+          End If
+        End If
+      Next
+
+      ' With no counted rows this returns before any sorting and leaves _errorMessage unchanged.
+      If Shift2 < 1 Then Return
+
+      Turn = 0
+      For Group = 1 To Sample
+        If Weights(Group) > Turn Then Turn = Weights(Group)
+      Next
+
+      ReDim Cells(Sample, Turn)
+
+      For Group = 1 To Sample
+        Span = Weights(Group)
+        ' Every factor needs at least two levels; otherwise the message names the factor number
+        ' and the build stops.
+        If Weights(Group) < 2 Then
+          _errorMessage = _messages(72) & Format(Group, "")
+          Return
+        End If
+        If Span > 0 Then
+          ChartHelpers.PollForCancel()
+          StyleMapper.AppendLine(_panel.RichTextBox_Notes, StringTable.ReadString(1191749))
+
+          Select Case Factors(Group).Var.DataType
+            Case Global.Reporting.Values.DataKind.Primary, Global.Reporting.Values.DataKind.Secondary
+              ReDim Items(Span)
+              ReDim Choices(Span)
+              For _rowIndex = 1 To Span
+                Dim args As Object() = {Matrix(Group, _rowIndex)}
+                ' The late-bound call takes its argument by reference, so any change is written
+                ' back into Matrix.
+                Dim copyBack As Boolean() = {True}
+                Items(_rowIndex) = NewLateBinding.LateGet(Nothing, GetType(Strings), StringTable.ReadString(456682), args, Nothing, Nothing, copyBack)
+                If copyBack(0) Then Matrix(Group, _rowIndex) = args(0)
+              Next
+              ArraySorter.RankObjectCore(1, Span, Items, Choices, Global.Reporting.Values.DataKind.Primary)
+            Case Global.Reporting.Values.DataKind.Tertiary
+              ReDim Items(Span)
+              ReDim Choices(Span)
+              For _rowIndex = 1 To Span
+                If ProcDataHelpers.IsDateValue(Matrix(Group, _rowIndex)) Then
+                  ' Dates are ranked by their OLE Automation number, so they sort chronologically.
+                  Items(_rowIndex) = CDate(Matrix(Group, _rowIndex)).ToOADate()
+                Else
+                  Dim args As Object() = {Matrix(Group, _rowIndex)}
+                  Dim copyBack As Boolean() = {True}
+                  Items(_rowIndex) = NewLateBinding.LateGet(Nothing, GetType(Strings), StringTable.ReadString(456682), args, Nothing, Nothing, copyBack)
+                  If copyBack(0) Then Matrix(Group, _rowIndex) = args(0)
+                End If
+              Next
+              ArraySorter.RankObjectCore(1, Span, Items, Choices, Global.Reporting.Values.DataKind.Primary)
+          End Select
+
+          For _rowIndex = 1 To Span
+            ' Choices holds the ranked order, so Cells gets each factor's levels ascending.
+            Cells(Group, _rowIndex) = Matrix(Group, Choices(_rowIndex))
+          Next
+          CellClassifier.ApplyValueOrder(Group, Span, Cells, Factors(Group).Var)
+        End If
+      Next
+
+      If Shift2 < 1 Then
+        _errorMessage = _messages(17)
+        Return
+      End If
+
+      Bound = 1
+      ' Sample = 3 gives Bolt = 8 and Weld = 7.
+      Bolt = CInt(2 ^ Sample)
+      Weld = Bolt - 1
+      ' Bound is the product of (levels + 1). Levels 2 and 3 give 3 * 4 = 12.
+      For _rowIndex = 1 To Sample
+        Bound = Bound * (Weights(_rowIndex) + 1)
+      Next
+
+      If Sample > 1 Then
+        For Sides = 2 To Sample
+          If Weights(Sides) > 0 Then
+            Pairs(Sides) = 1
+            ' Pairs(Sides) is the product of (levels + 1) over earlier factors. Levels 2, 3, 4
+            ' give Pairs(2) = 3 and Pairs(3) = 12.
+            For Rounding = 1 To Sides - 1
+              Pairs(Sides) = Pairs(Sides) * (Weights(Rounding) + 1)
+            Next
+          End If
+        Next
+      End If
+
+      ' Reallocating clears both arrays before ComputeDistribution fills them.
+      ReDim Counts(8)
+      ReDim Orders(8)
+      ComputeDistribution()
+      If Len(_errorMessage) > 0 Then Return
+    End Sub
+
+  End Class
+End Namespace

@@ -1,0 +1,204 @@
+Imports System.Math
+
+Namespace Reporting
+    Partial Friend NotInheritable Class CompatibilitySolver
+
+        Private Sub ComputeScores()
+            Dim lastRatios() As Double
+            Dim lastProfiles() As Double
+            Dim workCounts() As Integer
+
+            StyleMapper.AppendLine(_panel.RichTextBox_Notes, _messages(78))
+
+            Beam = 2
+
+            ' Snapshot Ratios and Profiles for indexes 0 to Misses before the two calls below, so
+            ' the loop at the end can put them back.
+            ReDim lastProfiles(Misses)
+            ReDim lastRatios(Misses)
+
+            For Run = 0 To Misses
+                lastRatios(Run) = Ratios(Run)
+                lastProfiles(Run) = Profiles(Run)
+            Next
+
+            ComputeDistribution()
+
+            If Len(_errorMessage) > 0 Then Exit Sub
+
+            ProcessNotes()
+
+            If Len(_errorMessage) > 0 Then Exit Sub
+
+            ReDim Extents(Sample)
+            ReDim Sizes(Sample)
+
+            ' Terms are bit masks over the factors, and a subset's mask is never larger than its
+            ' superset's. Going upward means each term's total already has its own sub-terms
+            ' removed before it is subtracted from the larger terms.
+            For Run = 1 To Weld - 1
+                If Run Mod 8 = 0 Then
+                    ChartHelpers.PollForCancel()
+                End If
+                If Markers(Run) = 1 Then
+                    Stage = Len(Keys(Run))
+                    Text = Keys(Run)
+                    Rib = 1
+                    For Height = 1 To Sample
+                        ' Factor 1 is letter "A", factor 2 is "B", and so on. Rib becomes the
+                        ' number of level combinations of this term, for example 3 × 4 = 12.
+                        If InStr(Text, Chr(Height + 64)) > 0 Then
+                            Orders(Height) = 1
+                            Counts(Height) = 1
+                            Rib = Rib * Weights(Height)
+                        Else
+                            Counts(Height) = 0
+                            Orders(Height) = 0
+                        End If
+                    Next
+                    For Panel = 1 To Rib
+                        PatternTables.ComputeLinearSum(Sample, Counts, Pairs, Retries)
+                        ' Read once per cell, because only terms after Run are changed below.
+                        Ceiling = Loads(Retries)
+                        For Chunk = Run + 1 To Weld
+                            ' Chunk keeps every bit of Run, so it is a larger term containing this
+                            ' one.
+                            If (Chunk And Run) = Run Then
+                                Loops = Len(Keys(Chunk))
+                                Token = Keys(Chunk)
+                                Deck = 1
+                                For Height = 1 To Sample
+                                    If InStr(Token, Chr(Height + 64)) > 0 Then
+                                        Extents(Height) = 1
+                                        Sizes(Height) = 1
+                                        Deck = Deck * Weights(Height)
+                                    Else
+                                        Sizes(Height) = 0
+                                        Extents(Height) = 0
+                                    End If
+                                Next
+                                For Zone = 1 To Deck
+                                    PatternTables.ComputeLinearSum(Sample, Sizes, Pairs, Shift)
+                                    Selected = 0
+                                    For Height = 1 To Sample
+                                        If Counts(Height) > 0 AndAlso Counts(Height) = Sizes(Height) Then
+                                            Selected = Selected + 1
+                                        End If
+                                    Next
+                                    ' Every factor of Run has the same level in this Chunk cell,
+                                    ' so the cell lies inside the current Run cell.
+                                    If Selected = Stage Then
+                                        Loads(Shift) = Loads(Shift) - Ceiling
+                                    End If
+                                    PatternTables.AdvanceCombinationInt(Sample, Weights, Sizes, Extents)
+                                Next
+                            End If
+                        Next
+                        PatternTables.AdvanceCombinationInt(Sample, Weights, Counts, Orders)
+                    Next
+                End If
+            Next
+
+            StyleMapper.AppendLine(_panel.RichTextBox_Notes, _messages(79))
+
+            RowCount = 1
+
+            For Run = 1 To Weld
+                If Run Mod 20 = 0 Then
+                    ChartHelpers.PollForCancel()
+                End If
+                If Markers(Run) = 1 Then
+                    Stage = Len(Keys(Run))
+                    Text = Keys(Run)
+                    Rib = 1
+                    For Height = 1 To Sample
+                        If InStr(Text, Chr(Height + 64)) > 0 Then
+                            Rib = Rib * Weights(Height)
+                            Orders(Height) = 1
+                            Counts(Height) = 1
+                        Else
+                            Counts(Height) = 0
+                            Orders(Height) = 0
+                        End If
+                    Next
+                    For Panel = 1 To Rib
+                        PatternTables.ComputeLinearSum(Sample, Counts, Pairs, Retries)
+                        ' Chunk ranges over every sub-term of Run, including Run itself.
+                        For Chunk = 1 To Run
+                            If (Run And Chunk) = Chunk Then
+                                Loops = Len(Keys(Chunk))
+                                Token = Keys(Chunk)
+                                Deck = 1
+                                ' Factors in Chunk stay at the current cell's level. Every other
+                                ' factor starts at level 1 and is stepped through all of its Deck
+                                ' combinations.
+                                ReDim workCounts(Sample)
+                                Gap = 1
+                                For Height = 1 To Sample
+                                    If InStr(Token, Chr(Height + 64)) > 0 Then
+                                        Extents(Height) = Orders(Height)
+                                        Sizes(Height) = Counts(Height)
+                                        workCounts(Height) = Counts(Height)
+                                        ' Gap is the product of w × (w − 2) over Chunk's factors.
+                                        ' Weights 3 and 4 give 3 × 1 × 4 × 2 = 24. Any factor with
+                                        ' weight 2 or less sets Gap to 0, and that sub-term adds
+                                        ' nothing.
+                                        If Weights(Height) > 2 Then
+                                            Gap = Gap * Weights(Height) * (Weights(Height) - 2)
+                                        Else
+                                            Gap = 0
+                                        End If
+                                    Else
+                                        Deck = Deck * Weights(Height)
+                                        workCounts(Height) = 1
+                                        Sizes(Height) = 0
+                                        Extents(Height) = 0
+                                    End If
+                                Next
+                                For Zone = 1 To Deck
+                                    PatternTables.ComputeLinearSum(Sample, workCounts, Pairs, Kind)
+                                    If Gap > 0 Then
+                                        If Gauge <> 0 Then
+                                            Forces(Retries) = Forces(Retries) + Gap / _weights(Kind)
+                                        ElseIf Ratios(Starts(Kind)) > 0.0000000001 Then
+                                            Forces(Retries) = Forces(Retries) + Gap / Ratios(Starts(Kind))
+                                        End If
+                                    End If
+                                    AdvanceCounters(Sample, Weights, Sizes, Extents, workCounts)
+                                Next
+                            End If
+                        Next
+                        ' Delta is added, the sum is divided by Misses squared, and the root is
+                        ' taken. With a sum of 8, Delta 10 and Misses 3: 18 / 9 = 2, root 1.414.
+                        Forces(Retries) = (Forces(Retries) + Delta) / Misses / Misses
+                        Forces(Retries) = Sqrt(Forces(Retries))
+                        PatternTables.AdvanceCombinationInt(Sample, Weights, Counts, Orders)
+                    Next
+                End If
+            Next
+
+            ' Index 0 takes only the Delta part.
+            Forces(0) = Delta / Misses / Misses
+            Forces(0) = Sqrt(Forces(0))
+
+            RowCount = 1
+
+            ' Set every level to 1 so the first linear index is the first cell.
+            For Group = 1 To Sample
+                Counts(Group) = 1
+            Next
+
+            For Run = 1 To Misses
+                PatternTables.ComputeLinearSum(Sample, Counts, Pairs, Retries)
+                _weights(Retries) = lastProfiles(Run)
+                Profiles(Run) = lastProfiles(Run)
+                Ratios(Run) = lastRatios(Run)
+                AdvanceCounters()
+            Next
+
+            ReDim lastProfiles(0)
+            ReDim lastRatios(0)
+        End Sub
+
+    End Class
+End Namespace

@@ -1,0 +1,263 @@
+Namespace Reporting
+Partial Friend NotInheritable Class CompatibilitySolver
+    ''' <summary>
+    ''' Being Partial, these fields are shared with every other part of this class, so renaming or
+    ''' removing one affects code outside this file. NotInheritable means no subclass can add state.
+    ''' </summary>
+    Private Label As String
+    ''' <summary>
+    ''' Arrays declared without bounds, like this one, stay Nothing until assigned or ReDim'd, so
+    ''' indexing them or reading Length first throws NullReferenceException.
+    ''' </summary>
+    Private Widths() As Double
+    Private FlangeCount As Integer
+    Private Thickness As Double
+    Private RowCount As Integer
+    Private ColumnCount As Integer
+    Private Depth As Double
+    Private Indices() As Integer
+    Private Index As Integer
+    Private Heights() As Double
+    ''' <summary>
+    ''' Step, End and Variant are Visual Basic keywords, so these fields need brackets when declared
+    ''' and when used unqualified; after "Me." the brackets can be dropped.
+    ''' </summary>
+    Private [Step] As Integer
+    Private Names() As String
+    Private Mode As Integer
+    Private Moments() As Double
+    Private Order As Integer
+    ''' <summary>
+    ''' String fields start as Nothing rather than an empty string; numeric fields start at zero.
+    ''' </summary>
+    Private Unit As String
+    Private Iterations As Integer
+    Private Status As String
+    Private Description As String
+    Private Precision As Integer
+    Private Total As Integer
+    Private Tag As String
+    Private Flags() As Integer
+    Private Selected As Integer
+    Private Pass As Integer
+    Private _weights() As Double
+    Private Area As Double
+    Private Segments As Integer
+    Private Grid(,) As Integer
+    Private Offsets() As Integer
+    Private Start As Integer
+    Private [End] As Integer
+    Private Layer As Integer
+    Private Section As Integer
+    Private Panel As Integer
+    Private Zone As Integer
+    Private Phase As Integer
+    Private Load As Double
+    Private Deflections() As Double
+    Private Cursor As Integer
+    Private Bands() As Integer
+    Private Ranks() As Integer
+    Private Spacing As Integer
+    Private Bays As Integer
+    Private Scale As Double
+    Private Payload As Object
+    Private Offset As Double
+    Private Sequence As Integer
+    Private Group As Integer
+    Private Level As Integer
+    ''' <summary>
+    ''' A Visual Basic array bound is the highest index, so this holds nine entries, 0 through 8,
+    ''' each starting as a default FactorType.
+    ''' </summary>
+    Private Factors(8) As Factors.FactorType
+    Private Caption As String
+    Private Filename As String
+    Private Heading As String
+    Private Comment As String
+    Private Sides As Integer
+    Private Ratios() As Double
+    Private _errorMessage As String
+    Private Weight As Double
+    Private Spans() As Double
+    Private Frames As Integer
+    ''' <summary>
+    ''' Starts as Nothing, so no panel window is linked until one is assigned.
+    ''' </summary>
+    Private _panel As ZENDEZO.PanelFrm
+    Private Keys() As String
+    Private Limit As Double
+    Private ElementKind As Reporting2.HeType
+    Private Tolerance As Double
+    Private Reach As Double
+    Private _rowIndex As Integer
+    Private Marks As Integer
+    Private Version As Integer
+    Private Ids() As Integer
+    Private Basis As Integer
+    Private Choices() As Integer
+    Private Shift As Integer
+    Private Kind As Integer
+    Private Retries As Integer
+    Private Width As Integer
+    Private Height As Integer
+    Private Checks As Integer
+    Private Attempts As Integer
+    Private MaxDepth As Integer
+    Private Path As String
+    Private Digits As Integer
+    Private Counts() As Integer
+    Private Sizes() As Integer
+    Private Code As Integer
+    Private Ordinal As Integer
+    Private Slot As Integer
+    Private Lengths() As Integer
+    Private Bucket As Integer
+    Private Stiffness() As Double
+    Private Inertia As Double
+    Private Modulus As Double
+    Private Stage As Integer
+    Private Loops As Integer
+    Private Remark As String
+    Private Reactions() As Double
+    Private Repeat As Integer
+    Private Orders() As Integer
+    Private Extents() As Integer
+    Private Notes As String
+    Private Revision As Integer
+    Private Ratio As Double
+    Private Cycle As Integer
+    Private Turn As Integer
+    Private Pivot As Integer
+    Private Lane As Integer
+    Private Spacings() As Integer
+    Private Nodes() As Integer
+    Private Aliases() As String
+    Private Tiers() As Integer
+    Private Ceiling As Double
+    Private Loads() As Double
+    Private Source As String
+    Private Yield As Double
+    Private Format As String
+    Private Prefix As String
+    Private Suffix As String
+    Private Tier As Integer
+    Private Shape As Integer
+    Private Gap As Double
+    Private Bound As Integer
+    Private Span As Integer
+    Private Column As Integer
+    Private Row As Integer
+    Private Quantity As Integer
+    Private Hits As Integer
+    Private Misses As Integer
+    Private Flag As Integer
+    Private Pairs() As Integer
+    Private Edges() As Integer
+    Private Pitch As Integer
+    Private Sample As Integer
+    Private Bias As Integer
+    Private Weights() As Integer
+    Private Plate As Integer
+    Private Rib As Integer
+    Private Deck As Integer
+    Private Grade As Integer
+    Private Profile As Integer
+    Private Batch As Integer
+    Private Strand As Integer
+    Private Bolt As Integer
+    Private Weld As Integer
+    Private Chord As Integer
+    Private PanelObjects() As Reporting2.PanelObjType
+    Private [Variant] As Integer
+    Private Moment As Double
+    Private Cap As Integer
+    Private Indexes() As Integer
+    Private Joint As Integer
+    Private Curvatures() As Double
+    Private Minimum As Integer
+    Private Captions() As String
+    Private Ply As Integer
+    Private Cell As Integer
+    Private Shears() As Double
+    Private Chain As Integer
+    Private Strain As Double
+    Private Stress As Double
+    Private Curves() As Double
+    Private Sheet As Integer
+    Private Beam As Integer
+    Private Girder As Integer
+    Private _messages() As String
+    ''' <summary>
+    ''' Twelve rulers, indexes 0 through 11, created with the class.
+    ''' </summary>
+    Private Rulers(11) As Reporting2.RulerType
+    Private Signature As String
+    Private Gauge As Integer
+    Private Pressure As Double
+    Private Forces() As Double
+    Private Locations() As Integer
+    Private Faces() As Integer
+    Private Groups() As Integer
+    Private Cutoff As Integer
+    Private Thicknesses() As Double
+    Private Bay As Integer
+    Private Codes() As String
+    Private Tick As Integer
+    Private Pressures() As Double
+    Private Angles() As Double
+    Private Areas() As Double
+    Private Headers() As String
+    Private Station As Integer
+    ''' <summary>
+    ''' Two section lists, indexes 0 and 1.
+    ''' </summary>
+    Private SectionLists(1) As Reporting2.SectionListType
+    Private Passes As Integer
+    Private Alignment As Integer
+    Private Parts As Integer
+    Private Slices As Integer
+    Private Checkpoint As Integer
+    Private Rule As Integer
+    Private Ruler As Integer
+    Private Shelf As Integer
+    Private Bin As Integer
+    Private Factor As Double
+    Private Seq As Integer
+    Private Delta As Double
+    Private Run As Integer
+    Private Chunk As Integer
+    Private Profiles() As Double
+    Private Starts() As Integer
+    Private Text As String
+    Private Token As String
+    Private Strings() As String
+    Private Threshold As Integer
+    Private Stack As Integer
+    Private Intensity As Double
+    Private Samples() As Double
+    Private Frame As Integer
+    Private Shift2 As Integer
+    Private Point As Reporting2.AxisInfo
+    Private Lines() As String
+    Private Category As String
+    Private Rounding As Integer
+    Private Coefficients() As Double
+    Private Markers() As Integer
+    Private Sweep As Integer
+    Private Window As Integer
+    Private Skew As Integer
+    ''' <summary>
+    ''' This field has the same name as the Values qualifier in its type. Inside this class's
+    ''' members, a plain Values refers to the field.
+    ''' </summary>
+    Private Values() As Values.ValueType
+    Private Shear As Double
+    Private Torque As Double
+    Private Axial As Double
+    Private Eccentricity As Double
+    Private Brackets() As Integer
+    Private Header As String
+    Private Ordinates() As Double
+    Private Damping As Double
+End Class
+End Namespace

@@ -1,0 +1,35 @@
+Namespace Reporting
+Partial Module ModelConfigLoader
+
+    Public Function FormatCovariance(ByRef row As Integer, ByRef model As MixedModelData.ModelState) As String
+
+        Dim result As String, index As Integer
+        Dim varId As Integer
+        Dim term As String
+        ' With zero covariates the result is empty, without even the header.
+        If model.Data.COV.NumCovVars = 0 Then
+            result = ""
+        Else
+            result = "Values of Covariates to be used: " & vbCrLf & vbCrLf
+            For index = 1 To model.Data.COV.NumCovVars
+                varId = model.Data.COV.CovVarId(
+                    index)
+                term = model.Data.Vars(
+                    varId).VarNameLabel & " = " & ListSamples.FormatNumberValue(
+                        model.Data.COV.Value(row, index),
+                        model.Formats(8))
+                ' The first term takes no separator, so two covariates read "A = 1, B = 2" with no
+                ' leading or trailing comma.
+                If index = 1 Then
+                    result = result & term
+                Else
+                    result = result & ", " & term
+                End If
+            Next index
+        End If
+
+        Return result
+
+    End Function
+End Module
+End Namespace

@@ -1,0 +1,110 @@
+Namespace Reporting
+Partial Friend NotInheritable Class ModelFitter2
+
+	Private Sub ShiftCoefficients()
+
+		RunLinearFit()
+		If Len(ErrorMessage) > 0 Then
+			Exit Sub
+		End If
+
+		' One parameter per selected term plus one more.
+		Fit.FPT.NumParms = TermCountTotal + 1
+		InitializeBounds()
+
+		' Walks downward so each coefficient moves up one slot before its old slot is overwritten.
+		' A value taken from a slot whose Model1 entry is above 5, a denominator term, is negated.
+		' Slot 0 ends as constant zero.
+		For TermIndex = Fit.FPT.NumParms To 1 Step -1
+			Fit.FPT.Beta(TermIndex) = Fit.FPT.Beta(TermIndex - 1)
+			If Fit.FPT.Model1(TermIndex - 1) > 5 Then
+				Fit.FPT.Beta(TermIndex) = -Fit.FPT.Beta(TermIndex)
+			End If
+		Next
+		Fit.FPT.Beta(0) = 0.0R
+
+	End Sub
+
+	Private Sub InitializeBounds()
+
+		'initial Fixed and Free parms
+		For TermIndex = 1 To Fit.FPT.NumParms
+			' Every parameter starts with the same symmetric range of plus or minus 1e119.
+			UpperBound(TermIndex) = -1.0E+119
+			UpperLimits(TermIndex) = 1.0E+119
+			Fit.FPT.FixedBound(TermIndex) = 1.0R
+		Next
+
+	End Sub
+
+	Private Sub BuildModelLabels()
+
+		'different algorithm for setting Num Parms for rational parms
+		'   setting Model1 indicates which ones are bounded
+		TermCountTotal = 0
+		' ReDim clears entries left by an earlier build. Model1 then holds the term numbers of
+		' selected terms, in order.
+		ReDim Fit.FPT.Model1(11)
+		Labels(1) = StringTable.GetString(956260)
+		ModelText = Labels(1)
+		YExpression = StringTable.GetString(28406)
+		For TermIndex = 1 To 10
+			If Fit.FPT.Inn(TermIndex) > 0 Then
+				TermCountTotal += 1
+				Fit.FPT.Model1(TermCountTotal) = TermIndex  'parm #
+				TermBuffer = StringTable.GetString(306732)
+				If Fit.FPT.Mult(TermIndex) <> 1 Then
+					TermBuffer = CStr(Fit.FPT.Mult(TermIndex)) & StringTable.GetString(566555)
+				End If
+				If Fit.FPT.Add(TermIndex) <> 0 Then  'add
+					TermBuffer = TermBuffer & StringTable.GetString(393449) & CStr(Fit.FPT.Add(TermIndex))
+				End If
+				If TermBuffer <> StringTable.GetString(306732) Then
+					TermBuffer = StringTable.GetString(37525) & TermBuffer & StringTable.GetString(37224)
+				End If
+				TermText = ListSamples.BuildTransformLabel(0, TermNames(Fit.FPT.Inn(TermIndex)), StringTable.GetString(4258), TermBuffer)
+				' Labels(1) is the leading label, so terms start at slot 2. Terms 6–10 restart
+				' numbering, so term 7 gets number 2.
+				If TermIndex <= 5 Then
+					Labels(TermCountTotal + 1) = StringTable.GetString(2962) & CStr(TermIndex)
+				Else
+					Labels(TermCountTotal + 1) = StringTable.GetString(2942) & CStr(TermIndex - 5)
+				End If
+				TermText = Labels(TermCountTotal + 1) & StringTable.GetString(559263) & TermText & StringTable.GetString(37224)
+				If TermIndex <= 5 Then
+					ModelText = ModelText & StringTable.GetString(393449) & TermText
+				Else
+					YExpression = YExpression & StringTable.GetString(393449) & TermText
+				End If
+			End If
+		Next
+
+		TermText = ""
+		OutputSummary = ""
+
+		' No denominator term selected gives a numerator-only model. An empty numerator gives the
+		' second form.
+		If YExpression = StringTable.GetString(28406) Then
+			Fit.FPT.Mdl = ModelText
+			Fit.FPT.Model = ModelText
+		ElseIf ModelText = StringTable.GetString(28406) Then
+			Fit.FPT.Mdl = StringTable.GetString(964171) & YExpression & StringTable.GetString(37224)
+			Fit.FPT.Model = StringTable.GetString(964178) & YExpression & StringTable.GetString(37224)
+		Else
+			Fit.FPT.Mdl = StringTable.GetString(37525) & ModelText & StringTable.GetString(956280) & YExpression & StringTable.GetString(37224)
+			Fit.FPT.Model = StringTable.GetString(37525) & ModelText & StringTable.GetString(954597) & YExpression & StringTable.GetString(37224)
+		End If
+
+		YExpression = ""
+		ModelText = ""
+
+		' Mdl and Model are assigned even when no term is selected.
+		If TermCountTotal = 0 Then
+			ErrorMessage = StringTable.GetString(956287)
+			Exit Sub
+		End If
+
+	End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,275 @@
+Imports System.Math
+Namespace Reporting
+    Partial Friend NotInheritable Class NonlinearFitter2
+        Private Sub GuardedEvaluate()
+            ' -1.7E+308 marks a missing value throughout. A missing x gives a missing estimate
+            ' without evaluating the model.
+            If ObsXValues(ObsLoopIndex) = -1.7E+308 Then
+                SpareValue15 = -1.7E+308
+            Else
+                ComputeEstimate()
+            End If
+        End Sub
+        Private Sub UpdateResiduals()
+            SpareInt17 = 0
+            If ObsXValues(ObsLoopIndex) = -1.7E+308 Then
+                SpareInt17 = 1
+            End If
+            If SpareInt17 = 1 Then
+                SpareValue15 = -1.7E+308
+                LastObsValue = -1.7E+308
+                ObsValues(ObsLoopIndex) = -1.7E+308
+                ObsWeights(ObsLoopIndex) = -1.7E+308
+                SpareVector3(ObsLoopIndex) = -1.7E+308
+                Exit Sub
+            End If
+            ComputeEstimate()
+            If RowWeights(ObsLoopIndex) = -1.7E+308 Or SpareValue15 = -1.7E+308 Then
+                LastObsValue = -1.7E+308
+                ObsWeights(ObsLoopIndex) = -1.7E+308
+                ObsValues(ObsLoopIndex) = -1.7E+308
+            Else
+                ' The residual used for SSError is on the transformed scale. ObsWeights instead
+                ' holds back-transformed fitted minus back-transformed observed, or missing if
+                ' either fails.
+                LastObsValue = RowWeights(ObsLoopIndex) - SpareValue15
+                ObsValues(ObsLoopIndex) = LastObsValue
+                SpareValue9 = FitRoutines.BackTransformY(Fit.FPT.YTransNo, SpareValue15)
+                ObsWeights(ObsLoopIndex) = -1.7E+308
+                If SpareValue9 <> -1.7E+308 Then
+                    ObsWeights(ObsLoopIndex) = SpareValue9
+                    SpareValue9 = FitRoutines.BackTransformY(Fit.FPT.YTransNo, RowWeights(ObsLoopIndex))
+                    If SpareValue9 <> -1.7E+308 Then
+                        ObsWeights(ObsLoopIndex) = ObsWeights(ObsLoopIndex) - SpareValue9
+                    Else
+                        ObsWeights(ObsLoopIndex) = -1.7E+308
+                    End If
+                End If
+            End If
+            ' ObsSkipped is 1 only during the summary pass, so SpareVector1 is written only then.
+            If ObsSkipped = 1 Then
+                SpareVector1(ObsLoopIndex) = SpareValue9
+            End If
+        End Sub
+        Private Sub ComputeEstimate()
+            SpareValue6 = Fit.FPT.Beta(1)
+            SpareValue4 = 1.0#
+            Dim ExclusionFlag As Integer = 0
+            Dim TermValue As Double
+            For SpareInt7 = 2 To Fit.FPT.NumParms
+                SpareInt8 = SpareInt7 - 1
+                SpareInt6 = Fit.FPT.Model1(SpareInt8)
+                TermValue = CurveModels.TransformValue(Fit.FPT.Inn(SpareInt6), ObsXValues(ObsLoopIndex), Fit.FPT.Add(SpareInt6), Fit.FPT.Mult(SpareInt6))
+                If TermValue = -1.7E+308 Then
+                    ExclusionFlag = 1
+                Else
+                    If SpareInt6 <= 5 Then
+                        SpareValue6 += TermValue * Fit.FPT.Beta(SpareInt7)
+                    Else
+                        SpareValue4 += (TermValue * Fit.FPT.Beta(SpareInt7))
+                    End If
+                End If
+            Next SpareInt7
+            ' The model is a ratio. Terms with index 5 or below go into the numerator after
+            ' Beta(1), and higher ones go into a denominator that starts at 1. Example: numerator
+            ' 3.5 and denominator 1.75 give 2. A zero denominator or any missing term makes the
+            ' estimate missing.
+            If Abs(SpareValue4) > 0 And ExclusionFlag = 0 Then
+                SpareValue15 = SpareValue6 / SpareValue4
+            Else
+                SpareValue15 = -1.7E+308
+            End If
+        End Sub
+        Private Sub ProcessObservations()
+            RegisterColumns()
+            If ErrorMessage <> "" Then Exit Sub
+            ' When storage is inactive, nothing is computed or written, not even the header.
+            If GlobalSettings.CurrentProcDataStorage.Active = False Then Exit Sub
+            For SpareInt40 = 1 To Fit.FPT.NumObs
+                ComputeObservation()
+                For ParamIndex = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
+                    If GlobalSettings.CurrentProcDataStorage.IsEnabled(ParamIndex) = True Then
+                        ' Column 1 holds the fit, 2 the lower limit, 3 the upper limit and 4 the
+                        ' residual.
+                        If ParamIndex = 1 Then
+                            ProcDataHelpers.StoreDouble(SpareValue15, SpareInt40, ParamIndex, 0)
+                        ElseIf ParamIndex = 2 Then
+                            ProcDataHelpers.StoreDouble(InitialLambda, SpareInt40, ParamIndex, 0)
+                        ElseIf ParamIndex = 3 Then
+                            ProcDataHelpers.StoreDouble(SpareValue2, SpareInt40, ParamIndex, 0)
+                        ElseIf ParamIndex = 4 Then
+                            ProcDataHelpers.StoreDouble(SpareValue16, SpareInt40, ParamIndex, 0)
+                        End If
+                    End If
+                Next ParamIndex
+            Next SpareInt40
+            ProcDataHelpers.WriteReportHeader(OwnerPanel, ReportSession, "")
+        End Sub
+        Private Sub RegisterColumns()
+            Dim ColumnCaptions(4) As String
+            ColumnCaptions(2) = StringTable.ReadString(935436)
+            ColumnCaptions(3) = StringTable.ReadString(935471)
+            GlobalSettings.CurrentProcDataStorage.InitializeStorage({167, 168, 169, 170}, Nothing, 1, "", "", 171, 172, 173, 174, 175, 176, 177, 178, ColumnCaptions, Nothing, Nothing, PanelObjects, "")
+            If GlobalSettings.CurrentProcDataStorage.FormError <> "" Then
+                ErrorMessage = GlobalSettings.CurrentProcDataStorage.FormError
+            End If
+        End Sub
+        Private Sub ComputeObservation()
+            SpareValue12 = FitRoutines.BackTransformY(Fit.FPT.YTransNo, RowWeights(SpareInt40))
+            If ObsXValues(SpareInt40) <> -1.7E+308 Then
+                'reset counter
+                ObsLoopIndex = 0
+                ObsXValues(0) = ObsXValues(SpareInt40)
+                SpareValue7 = ObsXValues(ObsLoopIndex)
+                For SpareInt22 = 2 To Fit.FPT.MaxPower
+                    SpareValue7 *= ObsXValues(ObsLoopIndex)
+                    SpareMatrix1(SpareInt22, ObsLoopIndex) = SpareValue7
+                Next
+                ComputeGradients()
+                SpareValue15 = SpareValue10
+                SpareValue8 = FitRoutines.BackTransformY(Fit.FPT.XTransNo, ObsXValues(SpareInt40))
+                ' The bias correction is applied only when _rowCount is not zero, both to the fit
+                ' and to both limits.
+                If _rowCount <> 0 Then
+                    SpareValue15 = FitRoutines.ApplyBiasTransform(Fit.FPT.YTransNo, SpareValue15, Fit.FPT.Sgm2, Fit.FPT.LogSgm2)
+                End If
+                If SpareValue15 <> -1.7E+308 Then
+                    ' The limits are set on the transformed scale, then each is back-transformed
+                    ' on its own.
+                    _lineWidth = Fit.FPT.TV * SpareValue18
+                    SpareValue2 = SpareValue15 + _lineWidth
+                    InitialLambda = SpareValue15 - _lineWidth
+                    SpareValue15 = FitRoutines.BackTransformY(Fit.FPT.YTransNo, SpareValue15)
+                    InitialLambda = FitRoutines.BackTransformY(Fit.FPT.YTransNo, InitialLambda)
+                    SpareValue2 = FitRoutines.BackTransformY(Fit.FPT.YTransNo, SpareValue2)
+                    If _rowCount <> 0 Then
+                        InitialLambda = FitRoutines.ApplyBiasTransform(Fit.FPT.YTransNo, InitialLambda, Fit.FPT.Sgm2, Fit.FPT.LogSgm2)
+                        SpareValue2 = FitRoutines.ApplyBiasTransform(Fit.FPT.YTransNo, SpareValue2, Fit.FPT.Sgm2, Fit.FPT.LogSgm2)
+                    End If
+                    ' A decreasing back-transform can reverse the limits, so they are put back in
+                    ' lower/upper order.
+                    If SpareValue2 < InitialLambda Then
+                        SpecialFunctions.Swap(SpareValue2, InitialLambda)
+                    End If
+                    If SpareValue12 <> -1.7E+308 And SpareValue15 <> -1.7E+308 Then
+                        ' The residual is observed minus fitted, both on the back-transformed
+                        ' scale.
+                        SpareValue16 = SpareValue12 - SpareValue15
+                    Else
+                        SpareValue16 = -1.7E+308
+                    End If
+                Else
+                    SpareValue16 = -1.7E+308
+                    SpareValue2 = -1.7E+308
+                    InitialLambda = -1.7E+308
+                End If
+            Else
+                SpareValue8 = -1.7E+308
+                SpareValue2 = -1.7E+308
+                InitialLambda = -1.7E+308
+                SpareValue16 = -1.7E+308
+                SpareValue15 = -1.7E+308
+            End If
+        End Sub
+        Private Sub ComputeFromXValue()
+            Dim XValue As Object = Fit.XVals(SpareInt40)
+            If XValue <> -1.7E+308 Then
+                ObsLoopIndex = 0
+                ObsXValues(0) = CDbl(XValue)
+                SpareValue7 = ObsXValues(ObsLoopIndex)
+                ComputeGradients()
+                SpareValue15 = SpareValue10
+                ' Here x is used as given, without the back-transform or bias correction applied
+                ' in ComputeObservation.
+                SpareValue8 = CDbl(XValue)
+                If SpareValue15 <> -1.7E+308 Then
+                    _lineWidth = Fit.FPT.TV * SpareValue18
+                    SpareValue2 = SpareValue15 + _lineWidth
+                    InitialLambda = SpareValue15 - _lineWidth
+                    SpareValue15 = FitRoutines.BackTransformY(Fit.FPT.YTransNo, SpareValue15)
+                    InitialLambda = FitRoutines.BackTransformY(Fit.FPT.YTransNo, InitialLambda)
+                    SpareValue2 = FitRoutines.BackTransformY(Fit.FPT.YTransNo, SpareValue2)
+                    If SpareValue2 < InitialLambda Then
+                        SpecialFunctions.Swap(SpareValue2, InitialLambda)
+                    End If
+                Else
+                    SpareValue2 = -1.7E+308
+                    InitialLambda = -1.7E+308
+                End If
+            Else
+                SpareValue8 = -1.7E+308
+                SpareValue2 = -1.7E+308
+                InitialLambda = -1.7E+308
+                SpareValue15 = -1.7E+308
+            End If
+        End Sub
+        Private Sub ComputeGradients()
+            If Fit.FPT.NumParms > 0 Then
+                For SpareInt45 = 1 To Fit.FPT.NumParms
+                    Fit.FPT.Gradient(SpareInt45) = 0.0#
+                    ' Parameters with FixedBound = 0 keep a zero gradient and add nothing to the
+                    ' variance.
+                    If Fit.FPT.FixedBound(SpareInt45) <> 0 Then
+                        GuardedEvaluate()
+                        SpareValue10 = SpareValue15
+                        If SpareValue10 <> -1.7E+308 Then
+                            SpareValue1 = Fit.FPT.Beta(SpareInt45)
+                            ' Forward-difference step scaled to the parameter's size. For example,
+                            ' Beta = 10 and DerivStep = 0.001 give 0.001 * 10.001 = 0.010001. Beta
+                            ' is put back afterwards, so later evaluations see the fitted value.
+                            ParamStep = (Fit.FPT.DerivStep * (Abs(SpareValue1) + Fit.FPT.DerivStep))
+                            Fit.FPT.Beta(SpareInt45) += ParamStep
+                            GuardedEvaluate()
+                            If SpareValue15 <> -1.7E+308 Then
+                                Fit.FPT.Gradient(SpareInt45) = (SpareValue15 - SpareValue10) / ParamStep
+                            End If
+                            Fit.FPT.Beta(SpareInt45) = SpareValue1
+                        End If
+                    End If
+                Next SpareInt45
+                ' Starting at 1 adds one unit of error variance to the parameter term g'Cg, so the
+                ' result is SdErr * Sqrt(1 + g'Cg).
+                SpareValue3 = 1.0#
+                For SpareInt12 = 1 To Fit.FPT.NumParms
+                    For SpareInt45 = 1 To Fit.FPT.NumParms
+                        SpareValue3 += Fit.FPT.Gradient(SpareInt45) * Fit.FPT.Gradient(SpareInt12) * Fit.FPT.CorrInv(SpareInt12, SpareInt45)
+                    Next SpareInt45
+                Next SpareInt12
+                SpareValue18 = Fit.FPT.SdErr * Sqrt(SpareValue3)
+            Else
+                ' With no parameters there is no gradient term, and the error is SdErr alone.
+                GuardedEvaluate()
+                SpareValue10 = SpareValue15
+                SpareValue18 = Fit.FPT.SdErr
+            End If
+        End Sub
+        Private Sub ComputeSummaryStatistics()
+            Fit.FPT.SSError = 0.0#
+            Fit.FPT.CantCompute = 0
+            Fit.FPT.NumNmObs = 0
+            BaseSumSquares = 0.0#
+            SpareValue13 = 0.0#
+            ObsSkipped = 1
+            ' The total sum of squares below is corrected for the mean. For observed values 1, 2
+            ' and 3 it is 14 - 6*6/3 = 2. Only rows whose residual is not missing count toward n
+            ' and the sums.
+            For ObsLoopIndex = 1 To Fit.FPT.NumObs
+                ' The cancel check runs every 50 rows.
+                If ObsLoopIndex Mod 50 = 0 Then ChartHelpers.PollForCancel()
+                UpdateResiduals()
+                If LastObsValue <> -1.7E+308 Then
+                    Fit.FPT.NumNmObs += 1
+                    Fit.FPT.SSError = Fit.FPT.SSError + LastObsValue * LastObsValue
+                    SpareValue13 = SpareValue13 + RowWeights(ObsLoopIndex)
+                    BaseSumSquares = BaseSumSquares + RowWeights(ObsLoopIndex) * RowWeights(ObsLoopIndex)
+                End If
+            Next ObsLoopIndex
+            ObsSkipped = 0
+            ' With no usable rows, CtotalSS keeps its earlier value rather than dividing by zero.
+            If Fit.FPT.NumNmObs <= 0 Then
+                Exit Sub
+            End If
+            Fit.FPT.CtotalSS = BaseSumSquares - SpareValue13 * SpareValue13 / Fit.FPT.NumNmObs
+        End Sub
+    End Class
+End Namespace

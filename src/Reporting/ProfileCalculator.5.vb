@@ -1,0 +1,206 @@
+Namespace Reporting
+Partial Friend NotInheritable Class ProfileCalculator
+    Private Sub ComputeResiduals()
+        For _currentIndex = 1 To _sectionCountB
+            ' The lateral flag takes precedence. If neither flag is 1, the entries are left
+            ' unchanged.
+            If _useLateralFlag = 1 Then
+                _baseSeries(_currentIndex) = _seriesValues(_currentIndex) - (_baseLoad + _gradientLoad * _gridPositions(_currentIndex))
+            ElseIf _useAxialFlag = 1 Then
+                _baseSeries(_currentIndex) = _seriesValues(_currentIndex) - _uniformLoad
+            End If
+        Next
+    End Sub
+    Private Sub Solve()
+        ' First _countE passes at lag 1, then _countC passes at lag _groupsPerRow. Both loops stop
+        ' at the first error.
+        _nodeCountC = 1
+        For _nodeCountB = 1 To _countE
+            ComputeDifferences()
+            If Len(_errorMessage) > 0 Then Exit Sub
+        Next
+        ChartHelpers.PollForCancel()
+        _nodeCountC = _groupsPerRow
+        For _nodeCountB = 1 To _countC
+            ComputeDifferences()
+            If Len(_errorMessage) > 0 Then Exit Sub
+        Next
+    End Sub
+    Private Sub ComputeDifferences()
+        ' Each pass takes a lag-_nodeCountC difference, so the series shortens by the lag, e.g.
+        ' 100 rows at lag 12 leave 88. The count is reduced before the check, so it stays reduced
+        ' even when the error is set.
+        _dataRowCount = _dataRowCount - _nodeCountC
+        If _dataRowCount < _countF + _countD + _countA + _countB Then
+            _errorMessage = StringTable.ReadString(933731)
+            Exit Sub
+        End If
+        For _currentIndex = 1 To _dataRowCount
+            ' Ascending order lets this overwrite in place, because index i reads i + lag, which
+            ' has not yet been written.
+            _baseSeries(_currentIndex) = _baseSeries(_currentIndex + _nodeCountC) - _baseSeries(_currentIndex)
+        Next
+    End Sub
+    Private Sub InitializeIterationArrays()
+        ReDim _heDensities(_countF) ' Slope effect
+        ReDim _spacingA(_countD) ' Factor effect
+        ReDim _spacingB(_countA) ' Additional System effect
+        ReDim _spacingC(_countB) ' Additional Nugget effect
+        For _runningIndex = 1 To _countF
+            _heDensities(_runningIndex) = 0.1#
+        Next _runningIndex
+        For _runningIndex = 1 To _countA
+            _spacingB(_runningIndex) = 0.1
+        Next _runningIndex
+        For _runningIndex = 1 To _countD
+            _spacingA(_runningIndex) = 0.1#
+        Next _runningIndex
+        For _runningIndex = 1 To _countB
+            _spacingC(_runningIndex) = 0.1#
+        Next _runningIndex
+        _vectorLength = _dataRowCount
+        If _countA + _countB = 0 Then
+            ' For example, _countF = 1 and _countD = 1 give 8.
+            _blockSize = 4 * (_countF + _countD)
+        Else
+            ' For example, F = 1, D = 0, A = 1, B = 0 and 12 groups give 2 + 12 + 1 = 15.
+            _blockSize = 2 * (_countF + _countD) + (_countA * _groupsPerRow + _countB * _groupsPerRow) + 1
+        End If
+        ' The data is padded by a band on each side. For example, a block of 8 and 88 rows give 8
+        ' + 1 + 88 + 8 + 2 = 107.
+        _matrixSize = _blockSize + 1 + _vectorLength + _blockSize + 2
+        ReDim _expandedVector(_matrixSize), _forwardVector(_matrixSize), _backwardVector(_matrixSize)
+        _bandOffset = _blockSize + 1 'Start of data area
+        ' Data fills bandOffset + 1 to bandOffset + vectorLength, and the padding stays zero.
+        For _rowIndex = 1 To _vectorLength
+            _runningIndex = _rowIndex + _bandOffset
+            _expandedVector(_runningIndex) = _baseSeries(_rowIndex)
+        Next
+        ChartHelpers.PollForCancel()
+        'Build matrix labels
+        _nodeCount = _countF + _countA + _countD + _countB
+        ReDim _codeList(_nodeCount) ' Variable labels
+        ReDim _codeLabels(_nodeCount)
+        ' Labels run F, A, D, B, matching the order of the effect arrays passed to
+        ' SmoothAndMeasure. Rows of the correlation matrix follow this order. Codes stay distinct
+        ' only while each count is below 1000.
+        _labelCount = 0
+        'Covariates
+        For _runningIndex = 1 To _countF
+            _labelCount = _labelCount + 1
+            _codeList(_labelCount) = 1000 + _runningIndex
+            _codeLabels(_labelCount) = StringTable.ReadString(933865) & CStr(_runningIndex) & StringTable.ReadString(37224)
+        Next _runningIndex
+        ChartHelpers.PollForCancel()
+        For _runningIndex = 1 To _countA
+            _labelCount = _labelCount + 1
+            _codeList(_labelCount) = 2000 + _runningIndex
+            _codeLabels(_labelCount) = StringTable.ReadString(933872) & CStr(_runningIndex) & StringTable.ReadString(37224)
+        Next _runningIndex
+        ChartHelpers.PollForCancel()
+        For _runningIndex = 1 To _countD
+            _labelCount = _labelCount + 1
+            _codeList(_labelCount) = 3000 + _runningIndex
+            _codeLabels(_labelCount) = StringTable.ReadString(933881) & CStr(_runningIndex) & StringTable.ReadString(37224)
+        Next _runningIndex
+        ChartHelpers.PollForCancel()
+        For _runningIndex = 1 To _countB
+            _labelCount = _labelCount + 1
+            _codeList(_labelCount) = 4000 + _runningIndex
+            _codeLabels(_labelCount) = StringTable.ReadString(933888) & CStr(_runningIndex) & StringTable.ReadString(37224)
+        Next _runningIndex
+        ChartHelpers.PollForCancel()
+        ' Estimate the variance components
+        _iterationCount = 0 ' We have not yet done an iteration.
+        _stepSize = 0.01 ' Set the initial tolerance.
+        If _nodeCount < 4 Then
+            _maxOrder = _nodeCount
+        Else
+            _maxOrder = 4
+        End If
+        ReDim _weightMatrix(0 To _maxOrder + 1, 0 To _maxIterations + 1) ' Working table
+
+        Call RecursiveSmoother.SmoothAndMeasure(_forwardVector, _expandedVector, _backwardVector, _heDensities, _spacingB, _spacingA, _spacingC, _groupsPerRow, _bandOffset, _vectorLength, _matrixSize, _blockSize, _countF, _countD, _countA, _countB, _convergedValue)
+
+        ' -100 is the failure value returned through _convergedValue.
+        If _convergedValue = -100 Then
+            Call ShowLoadError() : Exit Sub
+        End If
+
+        UpdateEstimates()
+
+        _previousResidual = _convergedValue ' Set the LogLikelihood of the last iteration
+        ReDim _priorVector(_matrixSize)
+        _iterationStatus = ""
+        Do
+            ChartHelpers.PollForCancel()
+            BuildInfluenceMatrix()
+            If Len(_errorMessage) > 0 Then Exit Sub
+' A rejected step jumps back here and skips BuildInfluenceMatrix, but the retry still counts
+' toward _maxIterations.
+L9399:
+            _iterationCount = _iterationCount + 1
+            If _iterationCount > _maxIterations Then
+                ' The count is rolled back and the last accepted deviance is restored.
+                _iterationCount = _iterationCount - 1
+                _convergedValue = _previousResidual
+                _convergenceMessage = StringTable.ReadString(933897)
+                Exit Do
+            End If
+            Call ComputeFactors()
+            If Len(_errorMessage) > 0 Then Exit Sub
+
+            Call RecursiveSmoother.SmoothAndMeasure(_forwardVector, _expandedVector, _backwardVector, _heDensities, _spacingB, _spacingA, _spacingC, _groupsPerRow, _bandOffset, _vectorLength, _matrixSize, _blockSize, _countF, _countD, _countA, _countB, _convergedValue)
+            If _convergedValue = -100 Then
+                Call ShowLoadError() : Exit Sub
+            End If
+
+            UpdateEstimates()
+            If _previousResidual < _convergedValue Then
+                ' Multiplying by 10 grows the adjustment after a worse fit. The tiny addend lets
+                ' an adjustment of zero grow as well.
+                _stepSizeAdjust = _stepSizeAdjust * 10 + 1.0E-20
+                Call RemoveContributions()
+                GoTo L9399 ' We need to get a larger fix
+            End If
+            ' An accepted step shrinks the adjustment for the next iteration.
+            _stepSizeAdjust = _stepSizeAdjust * 0.4
+            If Math.Abs(_previousResidual - _convergedValue) / _convergedValue < _relativeTolerance Then
+                _convergenceMessage = StringTable.ReadString(933954)
+                Exit Do
+            End If
+            _previousResidual = _convergedValue
+        Loop
+        ' Residual scale is the deviance over the degrees of freedom, e.g. 88 rows and 4 effects
+        ' give deviance / 84.
+        _timeStep = _convergedValue / (_dataRowCount - _countF - _countD - _countA - _countB)
+        ' The parentheses pass _referenceValue by value, so the call cannot change the field.
+        Call MatrixPrintHelpers.InvertWithDeterminant(_correlationMatrix, _nodeCount, _referenceLimit, (_referenceValue))
+        'We have the variance-covariance matrix of effects
+        ChartHelpers.PollForCancel()
+        ReDim _diagonalSqrt(_nodeCount) 'Standard errors
+        ' Standard errors must be taken before the diagonal is overwritten with 1 below.
+        For _runningIndex = 1 To _nodeCount
+            _diagonalSqrt(_runningIndex) = Math.Sqrt(_timeStep * _correlationMatrix(_runningIndex, _runningIndex))
+        Next
+        For _runningIndex = 1 To _nodeCount
+            ' Only the upper triangle is computed and then mirrored. A pair with either variance
+            ' not above ChartScale gets correlation 0.
+            For _innerIndex = _runningIndex + 1 To _nodeCount
+                If _correlationMatrix(_runningIndex, _runningIndex) > GlobalSettings.ChartScale And _correlationMatrix(_innerIndex, _innerIndex) > GlobalSettings.ChartScale Then
+                    _correlationMatrix(_runningIndex, _innerIndex) = _correlationMatrix(_runningIndex, _innerIndex) / Math.Sqrt(_correlationMatrix(_runningIndex, _runningIndex) * _correlationMatrix(_innerIndex, _innerIndex)) ' Correlations
+                Else
+                    _correlationMatrix(_runningIndex, _innerIndex) = 0
+                End If
+                _correlationMatrix(_innerIndex, _runningIndex) = _correlationMatrix(_runningIndex, _innerIndex)
+            Next _innerIndex
+            ' This is set after the inner loop, which still needs this row's variance.
+            _correlationMatrix(_runningIndex, _runningIndex) = 1 ' Diagonal correlations
+        Next _runningIndex
+        ' Set only on the normal path. Every early exit leaves it unchanged.
+        _solvedFlag = 1
+    End Sub
+
+
+End Class
+End Namespace

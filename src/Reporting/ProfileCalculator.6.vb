@@ -1,0 +1,152 @@
+Namespace Reporting
+    Partial Friend NotInheritable Class ProfileCalculator
+
+        ''' <summary>
+        ''' Solves the scaled normal equations from BuildInfluenceMatrix and adds each resulting
+        ''' step to the table entry named in _codeList. All arrays are 1-based, and index 0 is left
+        ''' unused.
+        ''' </summary>
+        Private Sub ComputeFactors()
+            ReDim _jacobianMatrix(_nodeCount, _nodeCount)
+            ReDim _curvatureVector(_nodeCount)
+            ReDim _momentVector(_nodeCount)
+            For _runningIndex = 1 To _nodeCount
+                ' Every diagonal entry of _correlationMatrix must be positive, because a zero one
+                ' makes the divisions below give Infinity or NaN. For example, a diagonal of 4
+                ' gives a moment of 2, and a product of 6 then gives a curvature of 3.
+                _momentVector(_runningIndex) = Math.Sqrt(_correlationMatrix(_runningIndex, _runningIndex))
+                _curvatureVector(_runningIndex) = _productVector(_runningIndex) / _momentVector(_runningIndex)
+            Next
+            For _runningIndex = 1 To _nodeCount
+                ' After scaling, the diagonal would be exactly 1. Adding _stepSizeAdjust raises it
+                ' (0.01 gives 1.01), which shortens the resulting step.
+                _jacobianMatrix(_runningIndex, _runningIndex) = 1 + _stepSizeAdjust
+                For _innerIndex = 1 To _runningIndex - 1
+                    _correlationMatrix(_runningIndex, _innerIndex) = _correlationMatrix(_innerIndex, _runningIndex)
+                    _jacobianMatrix(_innerIndex, _runningIndex) = _correlationMatrix(_innerIndex, _runningIndex) / (_momentVector(_runningIndex) * _momentVector(_innerIndex))
+                    _jacobianMatrix(_runningIndex, _innerIndex) = _jacobianMatrix(_innerIndex, _runningIndex)
+                Next
+            Next
+            MatrixPrintHelpers.InvertWithDeterminant(_jacobianMatrix, _nodeCount, _referenceLimit, GlobalSettings.ChartScale)
+            ' When the value returned in _referenceLimit is below GlobalSettings.ChartScale, only
+            ' an error text is set. No table changes, and _deflectionVector keeps its previous
+            ' contents.
+            If _referenceLimit < GlobalSettings.ChartScale Then
+                _errorMessage = StringTable.ReadString(933993)
+                Return
+            End If
+            ReDim _deflectionVector(_nodeCount)
+            ChartHelpers.PollForCancel()
+            For _runningIndex = 1 To _nodeCount
+                For _innerIndex = 1 To _nodeCount
+                    _deflectionVector(_runningIndex) = _deflectionVector(_runningIndex) + _jacobianMatrix(_runningIndex, _innerIndex) * _curvatureVector(_innerIndex)
+                Next
+                ' Dividing by the moment again turns the scaled solution back into the units of
+                ' the original parameter.
+                _deflectionVector(_runningIndex) = _deflectionVector(_runningIndex) / _momentVector(_runningIndex)
+                ' Each code packs group*1000 + index, so 2015 means group 2, index 15, and the
+                ' index must stay below 1000. Any group other than 1, 2 or 3 goes to _spacingC.
+                _tableGroup = CInt(Int(_codeList(_runningIndex) / 1000))
+                _currentIndex = CInt(_codeList(_runningIndex) - _tableGroup * 1000)
+                Select Case _tableGroup
+                    Case 1
+                        _heDensities(_currentIndex) = _heDensities(_currentIndex) + _deflectionVector(_runningIndex)
+                    Case 2
+                        _spacingB(_currentIndex) = _spacingB(_currentIndex) + _deflectionVector(_runningIndex)
+                    Case 3
+                        _spacingA(_currentIndex) = _spacingA(_currentIndex) + _deflectionVector(_runningIndex)
+                    Case Else
+                        _spacingC(_currentIndex) = _spacingC(_currentIndex) + _deflectionVector(_runningIndex)
+                End Select
+            Next
+        End Sub
+
+        ''' <summary>
+        ''' For each listed parameter, this steps it by _stepSize, reruns the smoother and stores
+        ''' one finite-difference row in _transformMatrix: forward minus prior, divided by
+        ''' _stepSize. _stepSize must be nonzero.
+        ''' </summary>
+        Private Sub BuildInfluenceMatrix()
+            ReDim _transformMatrix(_nodeCount, _matrixSize)
+            For _runningIndex = 1 To _nodeCount
+                _tableGroup = CInt(Int(_codeList(_runningIndex) / 1000))
+                _currentIndex = CInt(_codeList(_runningIndex) - _tableGroup * 1000)
+                Select Case _tableGroup
+                    Case 1
+                        _savedTemperature = _heDensities(_currentIndex)
+                        _heDensities(_currentIndex) = _heDensities(_currentIndex) + _stepSize
+                    Case 2
+                        _savedTemperature = _spacingB(_currentIndex)
+                        _spacingB(_currentIndex) = _spacingB(_currentIndex) + _stepSize
+                    Case 3
+                        _savedTemperature = _spacingA(_currentIndex)
+                        _spacingA(_currentIndex) = _spacingA(_currentIndex) + _stepSize
+                    Case Else
+                        _savedTemperature = _spacingC(_currentIndex)
+                        _spacingC(_currentIndex) = _spacingC(_currentIndex) + _stepSize
+                End Select
+                RecursiveSmoother.SmoothAndMeasure(_priorVector, _expandedVector, _backwardVector, _heDensities, _spacingB, _spacingA, _spacingC, _groupsPerRow, _bandOffset, _vectorLength, _matrixSize, _blockSize, _countF, _countD, _countA, _countB, _convergedValue)
+                ChartHelpers.PollForCancel()
+                If _convergedValue = -100 Then
+                    ShowLoadError()
+                    Return
+                End If
+                ' Restoring the value before the next parameter keeps each row a change in one
+                ' parameter only.
+                Select Case _tableGroup
+                    Case 1
+                        _heDensities(_currentIndex) = _savedTemperature
+                    Case 2
+                        _spacingB(_currentIndex) = _savedTemperature
+                    Case 3
+                        _spacingA(_currentIndex) = _savedTemperature
+                    Case Else
+                        _spacingC(_currentIndex) = _savedTemperature
+                End Select
+                For _innerIndex = 1 To _matrixSize
+                    _transformMatrix(_runningIndex, _innerIndex) = (_forwardVector(_innerIndex) - _priorVector(_innerIndex)) / _stepSize
+                Next
+            Next
+            ReDim _correlationMatrix(_nodeCount, _nodeCount)
+            ReDim _productVector(_nodeCount)
+            ' Only the upper triangle is summed here, and the loop after this one mirrors it into
+            ' the lower half.
+            For _currentIndex = 1 To _matrixSize
+                For _runningIndex = 1 To _nodeCount
+                    _productVector(_runningIndex) = _productVector(_runningIndex) + _transformMatrix(_runningIndex, _currentIndex) * _forwardVector(_currentIndex)
+                    For _innerIndex = _runningIndex To _nodeCount
+                        _correlationMatrix(_runningIndex, _innerIndex) = _correlationMatrix(_runningIndex, _innerIndex) + _transformMatrix(_runningIndex, _currentIndex) * _transformMatrix(_innerIndex, _currentIndex)
+                    Next
+                Next
+            Next
+            For _runningIndex = 1 To _nodeCount
+                For _innerIndex = 1 To _runningIndex - 1
+                    _correlationMatrix(_runningIndex, _innerIndex) = _correlationMatrix(_innerIndex, _runningIndex)
+                Next
+            Next
+        End Sub
+
+        ''' <summary>
+        ''' Undoes ComputeFactors by subtracting the same _deflectionVector through the same code
+        ''' decoding. It is valid only after ComputeFactors ran to the end and _codeList has not
+        ''' changed.
+        ''' </summary>
+        Private Sub RemoveContributions()
+            For _runningIndex = 1 To _nodeCount
+                _tableGroup = CInt(Int(_codeList(_runningIndex) / 1000))
+                _currentIndex = CInt(_codeList(_runningIndex) - _tableGroup * 1000)
+                Select Case _tableGroup
+                    Case 1
+                        _heDensities(_currentIndex) = _heDensities(_currentIndex) - _deflectionVector(_runningIndex)
+                    Case 2
+                        _spacingB(_currentIndex) = _spacingB(_currentIndex) - _deflectionVector(_runningIndex)
+                    Case 3
+                        _spacingA(_currentIndex) = _spacingA(_currentIndex) - _deflectionVector(_runningIndex)
+                    Case Else
+                        _spacingC(_currentIndex) = _spacingC(_currentIndex) - _deflectionVector(_runningIndex)
+                End Select
+            Next
+        End Sub
+
+    End Class
+End Namespace

@@ -1,0 +1,254 @@
+Namespace Reporting
+Partial Friend NotInheritable Class ProfileCalculator
+
+#Region "Dimensions"
+
+    ''' <summary>
+    ''' Numeric fields start at zero and String fields at Nothing. A routine that reads one before
+    ''' it is assigned gets that default rather than an error.
+    ''' </summary>
+    Private _savedUpperValue As Double
+    Private _savedLowerValue As Double
+    Private _savedMidValue As Double
+    Private _loopStartIndex As Integer
+    Private _headerTitle As String
+    Private _tableRowCount As Integer
+    Private _pointCount As Integer
+    Private _unitLabel As String
+    Private _pressureLow As Double
+    Private _currentTabulatedValue As Double
+    Private _frameIndex As Integer
+    Private _lateralForceCoefficient As Double
+    Private _lateralRatio As Double
+    Private _lateralLabel As String
+    Private _lateralDenominator As Double
+    Private _lateralNumerator As Double
+    Private _lateralPanelCount As Integer
+    Private _lateralIndex As Integer
+    Private _momentCoefficient As Double
+    Private _axialRatio As Double
+    Private _axialLabel As String
+    Private _axialDenominator As Double
+    Private _axialNumerator As Double
+    Private _axialPanelCount As Integer
+    Private _axialIndex As Integer
+    Private _totalLoadRows As Integer
+    Private _lateralRowLimit As Integer
+    Private _bendingLabel As String
+    Private _sectionLabel As String
+    Private _percentReduction As Double
+    Private _allowableStress As Double
+    Private _sheetIndex As Integer
+    Private _savedTemperature As Double
+    Private _tableGroup As Integer
+    ''' <summary>
+    ''' Flags here are Integer, not Boolean, so a test written as "= 1" and one written as "&lt;&gt;
+    ''' 0" disagree for any value other than 0 or 1.
+    ''' </summary>
+    Private _solvedFlag As Integer
+    Private _referenceValue As Double
+    Private _referenceLimit As Double
+    Private _convergenceMessage As String
+    Private _iterationStatus As String
+    Private _previousResidual As Double
+    Private _maxOrder As Integer
+    Private _stepSize As Double
+    Private _iterationCount As Integer
+    Private _labelCount As Integer
+    Private _nodeCountB As Integer
+    Private _nodeCountC As Integer
+    Private _targetStress As Double
+    Private _pitchCoefficient As Double
+    Private _cosineFactor As Double
+    Private _sineFactor As Double
+    Private _dampingRatio As Double
+    Private _seismicCoefficient As Double
+    Private _windPressure As Double
+    Private _solveCompleted As Integer
+    Private _scaleFactor As Double
+    Private _tolerance As Double
+    Private _timeStep As Double
+    Private _uniformLoad As Double
+    Private _gradientLoad As Double
+    Private _baseLoad As Double
+    Private _rowOffset As Integer
+    Private _extendedCount As Integer
+    Private _convergedValue As Double
+    Private _rowIndex As Integer
+    Private _bandOffset As Integer
+    Private _matrixSize As Integer
+    Private _blockSize As Integer
+    Private _vectorLength As Integer
+    Private _dimension As Integer
+    Private _columnCount As Integer
+    Private _rowTotal As Integer
+    Private _lowerBound As Double
+    Private _upperBound As Double
+    Private _nodeCount As Integer
+    Private _printedFlag As Integer
+    Private _flagCounter As Integer
+    Private _groupCount As Integer
+    Private _ruleCount As Integer
+    Private _tensionLimit As Double
+    Private _compressionLimit As Double
+    Private _bucklingFactor As Double
+    Private _yieldStrength As Double
+    Private _meanResidual As Double
+    Private _outputScale As Double
+    Private _passCount As Integer
+    Private _maxDeviation As Double
+    Private _sectionCountB As Integer
+    Private _runningIndex As Integer
+    Private _gridStepCounter As Integer
+    Private _columnStepCounter As Integer
+    Private _innerIndex As Integer
+    Private _leftBoundary As Double
+    Private _rightBoundary As Double
+    Private _errorState As Integer
+    Private _interpolateFlag As Integer
+    Private _invalidFlag As Integer
+    Private _currentIndex As Integer
+    Private _maxValue As Double
+    Private _minValue As Double
+    Private _rulerMode As Integer
+    Private _dataRowCount As Integer
+    Private _errorMessage As String
+    Private _numberFormat As String
+
+#End Region
+
+#Region "Dimensions - THle"
+
+    Private _labelOffset As Integer
+    Private _printWidth As Integer
+    Private _sampleCount As Integer
+
+    Private _validCount As Integer
+    Private _markedCount As Integer
+    Private _suffixText As String
+    Private _prefixText As String
+    Private _tableIndex As Integer
+    Private _indexOffset As Integer
+    Private _layerCount As Integer
+    Private _cellIndex As Integer
+    Private _patternIndex As Integer
+    Private _tierCount As Integer
+    Private _ringCount As Integer
+    Private _steelIndex As Integer
+    Private _outputMode As Integer
+    Private _selectionCode As Integer
+    Private _selectionIndex As Integer
+
+#End Region
+
+#Region "Dimensions - THle2"
+
+    Private _rawRatio As Double
+    Private _stepSizeAdjust As Double
+    Private _relativeTolerance As Double
+    Private _maxIterations As Integer
+    Private _extraCount As Integer
+    Private _baseCount As Integer
+    Private _groupSize As Integer
+    Private _groupsPerRow As Integer
+    Private _groupStep As Integer
+    Private _useLateralFlag As Integer
+    Private _useAxialFlag As Integer
+    Private _countB As Integer
+    Private _countC As Integer
+    Private _countA As Integer
+    Private _countD As Integer
+    Private _countE As Integer
+    Private _countF As Integer
+    Private _interpolationFlag As Integer
+
+#End Region
+
+#Region "Common items"
+
+    Private _heSection As Reporting2.HeType
+    ''' <summary>
+    ''' Declared without bounds, this array is Nothing until a ReDim sizes it. Reading an element or
+    ''' UBound before then throws.
+    ''' </summary>
+    Private _outputRow() As Object
+    ''' <summary>
+    ''' Declared with upper bound 1, so it holds exactly two entries, indices 0 and 1, from
+    ''' construction on. Each element starts at its type's default until filled.
+    ''' </summary>
+    Private _sectionList(1) As Reporting2.SectionListType
+    Private _matPrint As MatrixPrintHelpers.MatPrintType
+    Private _factorTable() As Factors.FactorType
+    Private _valueTable() As Values.ValueType
+    ''' <summary>
+    ''' VB array bounds are inclusive, so this table always has 15 entries, indices 0 through 14.
+    ''' Loops over it must stop at 14 or use UBound.
+    ''' </summary>
+    Private _rulerTable(14) As Reporting2.RulerType
+    Private _labelTable() As String
+    ''' <summary>
+    ''' Elements are Object, so numbers stored here are boxed and must be converted when read back.
+    ''' </summary>
+    Private _rawValues() As Object
+    Private _seriesValues() As Double
+    Private _seriesIndices() As Integer
+    Private _gridPositions() As Double
+    Private _displacementVector() As Double
+    Private _residualVector() As Double
+    Private _forwardVector() As Double
+    Private _expandedVector() As Double
+    Private _priorVector() As Double
+    Private _diagonalSqrt() As Double
+    Private _backwardVector() As Double
+    Private _codeList() As Double
+    Private _weightVector() As Double
+    Private _baseSeries() As Double
+    Private _scaleVector() As Double
+    Private _offsetVector() As Double
+    Private _codeLabels() As String
+    Private _heDensities() As Double
+    Private _spacingA() As Double
+    Private _spacingB() As Double
+    Private _spacingC() As Double
+    ''' <summary>
+    ''' Both dimensions are set together by ReDim. ReDim Preserve can only change the last
+    ''' dimension, so resizing rows discards the contents.
+    ''' </summary>
+    Private _correlationMatrix(,) As Double
+    Private _productVector() As Double
+    Private _weightMatrix(,) As Double
+    Private _chainVector() As Double
+    Private _gainVector() As Double
+    Private _jacobianMatrix(,) As Double
+    Private _curvatureVector() As Double
+    Private _momentVector() As Double
+    Private _shearVector() As Double
+    Private _accumulatedVector() As Double
+    Private _upperVector() As Double
+    Private _lowerVector() As Double
+    Private _sumSquares() As Double
+    Private _stressVector() As Double
+    Private _strainVector() As Double
+    Private _transformMatrix(,) As Double
+    Private _deflectionVector() As Double
+    Private _groupIndices() As Integer
+    Private _formatStrings() As String
+    Private _unitNames() As String
+    Private _orderIndices() As Integer
+    Private _reportRow() As Object
+    Private _panelObjects() As Reporting2.PanelObjType
+    ''' <summary>
+    ''' Holds the owning panel form and stays Nothing until assigned.
+    ''' </summary>
+    Private _panelForm As ZENDEZO.PanelFrm
+    Private _baseVector() As Double
+    Private _widthVector() As Double
+    Private _dimensionX As Integer
+    Private _solveMode As Integer
+    Private _extraMode As Integer
+    Private _lastIndex As Integer
+
+#End Region
+
+End Class
+End Namespace

@@ -1,0 +1,117 @@
+Namespace Reporting
+
+    Partial Friend NotInheritable Class ReportBuilder
+
+        Private Sub BuildReport5()
+            ' Every percent column divides by Diameter, so a zero or negative value skips the
+            ' whole section instead of printing infinite or negative percents.
+            If Diameter <= 0 Then
+                Return
+            End If
+            ActiveCount = 0
+            AutoReportModule.ApplyRulerJustifications(Rulers(8), Cursor)
+            AutoReportModule.SetReportTitleOnly(Labels(6), 0, Cursor)
+            ' 100 * (1 - Coefficient) is concatenated into both header captions, e.g. Coefficient
+            ' 0.05 prints "95".
+            AutoReportModule.Invoke("", 0, StringTable.ReadString(370220) & 100 * (1 - Coefficient) & StringTable.ReadString(29421), 0, Humidity, Alignment, StringTable.ReadString(370291) & 100 * (1 - Coefficient) & StringTable.ReadString(29421), 0, StringTable.ReadString(830375), 0, "", 0, Cursor)
+            AutoReportModule.Invoke(Labels(30), 0, Labels(10), 0, StringTable.ReadString(671639), 0, Labels(10), 0, StringTable.ReadString(877146), 0, "", 0, Cursor)
+
+            ' ReDim without Preserve resets every slot to Nothing, so values from the previous row
+            ' never carry over. Slot 0 is never used, and slot 6 stays empty and prints as a blank
+            ' column.
+            ReDim _rowValues(6)
+            _rowValues(1) = Mnemonic
+            ' Each array entry is a variance. Its square root is a standard deviation, scaled by
+            ' Humidity, e.g. variance 0.04 with Humidity 6 gives 0.2 * 6 = 1.2.
+            _rowValues(2) = ListSamples.FormatNumberValue(Math.Sqrt(Sigmas(1)) * Humidity, Names(1))
+            _rowValues(3) = ListSamples.FormatNumberValue(Math.Sqrt(Loads(1)) * Humidity, Names(1))
+            _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Taus(1)) * Humidity, Names(1))
+            ' Percent column: Humidity * 100 * sqrt(variance) / Diameter, e.g. 6 * 100 * 0.2 / 12
+            ' = 10. It is formatted with Names(2), while the spread columns use Names(1).
+            _rowValues(5) = ListSamples.FormatNumberValue(Humidity * 100 * Math.Sqrt(Loads(1)) / Diameter, Names(2))
+            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, _rowValues(5), Alignment, _rowValues(6), Alignment, Cursor, "", 0)
+
+            ReDim _rowValues(6)
+            _rowValues(1) = StringTable.ReadString(1111455)
+            _rowValues(2) = ListSamples.FormatNumberValue(Math.Sqrt(Sigmas(2)) * Humidity, Names(1))
+            _rowValues(3) = ListSamples.FormatNumberValue(Math.Sqrt(Loads(2)) * Humidity, Names(1))
+            _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Taus(2)) * Humidity, Names(1))
+            _rowValues(5) = ListSamples.FormatNumberValue(Humidity * 100 * Math.Sqrt(Loads(2)) / Diameter, Names(2))
+            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, _rowValues(5), Alignment, _rowValues(6), Alignment, Cursor, "", 0)
+
+            ReDim _rowValues(6)
+            _rowValues(1) = StringTable.ReadString(1111267)
+            _rowValues(2) = ListSamples.FormatNumberValue(Math.Sqrt(Sigmas(3)) * Humidity, Names(1))
+            _rowValues(3) = ListSamples.FormatNumberValue(Math.Sqrt(Loads(3)) * Humidity, Names(1))
+            _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Taus(3)) * Humidity, Names(1))
+            _rowValues(5) = ListSamples.FormatNumberValue(Humidity * 100 * Math.Sqrt(Loads(3)) / Diameter, Names(2))
+            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, _rowValues(5), Alignment, _rowValues(6), Alignment, Cursor, "", 0)
+
+            ' This row has one more slot than the others, and both slots 6 and 7 are passed to
+            ' AppendValues empty. Its values come from scalar fields rather than the indexed
+            ' arrays.
+            ReDim _rowValues(7)
+            _rowValues(1) = StringTable.ReadString(1111326)
+            _rowValues(2) = ListSamples.FormatNumberValue(Humidity * Math.Sqrt(Pressure), Names(1))
+            _rowValues(3) = ListSamples.FormatNumberValue(Humidity * Math.Sqrt(Density), Names(1))
+            _rowValues(4) = ListSamples.FormatNumberValue(Humidity * Math.Sqrt(Stress), Names(1))
+            _rowValues(5) = ListSamples.FormatNumberValue(Humidity * 100 * Math.Sqrt(Density) / Diameter, Names(1))
+            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, _rowValues(5), Alignment, _rowValues(6), Alignment, _rowValues(7), Alignment, Cursor, "", 0)
+
+            ReDim _rowValues(6)
+            _rowValues(1) = StringTable.ReadString(1111357)
+            _rowValues(2) = ListSamples.FormatNumberValue(Math.Sqrt(Sigmas(4)) * Humidity, Names(1))
+            _rowValues(3) = ListSamples.FormatNumberValue(Math.Sqrt(Loads(4)) * Humidity, Names(1))
+            _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Taus(4)) * Humidity, Names(1))
+            _rowValues(5) = ListSamples.FormatNumberValue(Humidity * 100 * Math.Sqrt(Loads(4)) / Diameter, Names(2))
+            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, _rowValues(5), Alignment, _rowValues(6), Alignment, Cursor, "", 0)
+
+            ReDim _rowValues(6)
+            _rowValues(1) = StringTable.ReadString(1111384)
+            _rowValues(2) = ListSamples.FormatNumberValue(Math.Sqrt(Rotation) * Humidity, Names(1))
+            _rowValues(3) = ListSamples.FormatNumberValue(Math.Sqrt(Strain) * Humidity, Names(1))
+            _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Displacement) * Humidity, Names(1))
+            ' Depth is kept because it alone decides the rating below, so it must be assigned
+            ' before the threshold checks.
+            Depth = Humidity * 100 * Math.Sqrt(Strain) / Diameter
+            _rowValues(5) = ListSamples.FormatNumberValue(Depth, Names(2))
+            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, _rowValues(5), Alignment, _rowValues(6), Alignment, Cursor, "", 0)
+
+            ReDim _rowValues(6)
+            _rowValues(1) = StringTable.ReadString(1111399)
+            _rowValues(2) = ListSamples.FormatNumberValue(Math.Sqrt(LoadY) * Humidity, Names(1))
+            _rowValues(3) = ListSamples.FormatNumberValue(Math.Sqrt(LoadZ) * Humidity, Names(1))
+            _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(LoadX) * Humidity, Names(1))
+            _rowValues(5) = ListSamples.FormatNumberValue(Humidity * 100 * Math.Sqrt(LoadZ) / Diameter, Names(2))
+            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, _rowValues(5), Alignment, _rowValues(6), Alignment, Cursor, "", 0)
+
+            ' The row buffer is reused for the summary values, overwriting slots 1 to 3 of the
+            ' last component row.
+            _rowValues(1) = Altitude
+            _rowValues(2) = Temperature
+            _rowValues(3) = Diameter
+            AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(1111472), 0, Cursor, 0)
+            AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(295317), 0, Cursor, 0)
+            AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(1111535), 0, _rowValues(1), Alignment, Cursor, 0)
+            AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(1111568), 0, _rowValues(2), Alignment, Cursor, 0)
+            AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(877146), 0, _rowValues(3), Alignment, Cursor, 0)
+            AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(295317), 0, Cursor, 0)
+
+            ' Bounds are exclusive, so exactly 10 falls in the second band. If Strain is negative,
+            ' Sqrt returns NaN, every comparison is false, and the last label is chosen.
+            If Depth < 10 Then
+                AutoReportModule.AddBottomInfo2Parts(Labels(50), 0, Cursor, 3)
+            ElseIf Depth < 20 Then
+                AutoReportModule.AddBottomInfo2Parts(Labels(51), 0, Cursor, 3)
+            ElseIf Depth < 30 Then
+                AutoReportModule.AddBottomInfo2Parts(Labels(52), 0, Cursor, 3)
+            Else
+                AutoReportModule.AddBottomInfo2Parts(Labels(53) & StringTable.ReadString(50523) & Labels(54), 0, Cursor, 3)
+            End If
+
+            AutoReportModule.ApplyKeepTogetherLayout(Cursor, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.[Double], 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
+        End Sub
+
+    End Class
+
+End Namespace

@@ -1,0 +1,448 @@
+Imports System.ComponentModel
+Imports Reporting
+
+Namespace ZENDEZO
+Partial Public NotInheritable Class BAPlotFrm
+    Inherits System.Windows.Forms.Form
+
+#Region "GroupBox3 Procedures: Label/Symbol Definition"
+
+
+	Private Sub LegendGroupChecked(ByVal d As Object, ByVal e As System.EventArgs)
+		Dim SfIndex As Integer
+		Dim badState As Boolean
+
+		' GroupOrder maps the 1-based list position to a GLab index, so the list order can differ
+		' from the label order.
+		SfIndex = _plot.Legend.GroupOrder(GetCheckedListBox4.SelectedIndex + 1)
+
+		badState = GetCheckedListBox4.GetItemChecked(GetCheckedListBox4.SelectedIndex)
+
+		' The checked state is written into Show first. The other controls are then filled from
+		' the stored label.
+		With _plot.Legend.GLab(SfIndex)
+			If badState = False Then
+				.Show = 0
+				Panel17.Enabled = False
+			Else
+				.Show = 1
+				Panel17.Enabled = True
+			End If
+
+			If .CustomFont = 0 Then
+				CheckBox26.Checked = False
+			Else
+				CheckBox26.Checked = True
+			End If
+
+			If .CustomLabel = 0 Then
+				GetCheckBox15.Checked = False
+			Else
+				GetCheckBox15.Checked = True
+			End If
+
+			If .CustomLayout = 0 Then
+				CheckBox32.Checked = False
+			Else
+				CheckBox32.Checked = True
+			End If
+
+			If .CustomTitle = 0 Then
+				GetCheckBox9.Checked = False
+			Else
+				GetCheckBox9.Checked = True
+			End If
+
+			If .CustomSize = 0 Then
+				GetCheckBox14.Checked = False
+			Else
+				GetCheckBox14.Checked = True
+			End If
+
+			If .NewColumn = 0 Then
+				GetCheckBox1.Checked = False
+			Else
+				GetCheckBox1.Checked = True
+			End If
+			If .ShowVertSpace = 0 Then
+				GetCheckBox5.Checked = False
+			Else
+				GetCheckBox5.Checked = True
+			End If
+
+			GetTextBox10.Text = .TxT.Text
+			GetTextBox15.Text = .Title.Text
+			MarginSpinBox.Value = .SymbolSize
+			GetSpinBox1.Value = .VerticalSpace
+		End With
+	End Sub
+
+	Private Sub LineItemChanged(ByVal d As Object, ByVal e As System.EventArgs)
+		Dim badState As Boolean
+		Dim k As Integer
+
+		k = GetCheckedListBox5.SelectedIndex
+		badState = GetCheckedListBox5.GetItemChecked(k)
+
+		' Line is 1-based, while the list index is 0-based.
+		With _plot.Line(k + 1)
+			If badState = False Then
+				.Active = 0
+				GetPanel33.Enabled = False
+			Else
+				.Active = 1
+				GetPanel33.Enabled = True
+			End If
+
+			GetTextBox4.Text = .X1
+			GetTextBox23.Text = .X2
+			GetTextBox3.Text = .Y1
+			GetTextBox13.Text = .Y2
+
+			Call PlotRenderer3.DrawLinePreview(0, GetSplitButton12, .Line)
+		End With
+	End Sub
+
+	Private Sub CommentSelectionChanged(ByVal d As Object, ByVal e As System.EventArgs)
+		' SelectedIndex is -1 when nothing is selected, and Comments would then be read at index
+		' 0.
+		If GetCheckedListBox7.SelectedIndex > -1 Then
+			With _plot.Labs.Comments(GetCheckedListBox7.SelectedIndex + 1)
+				If .Active = 0 Then
+					GetPanel52.Enabled = False
+				Else
+					GetPanel52.Enabled = True
+				End If
+				GetTextBox5.Text = .Text
+				' Each position value is taken from the slot of the comment's current LayType.
+				GetTextBox7.Text = .LocationV(.LayType)
+				GetTextBox6.Text = .LocationH(.LayType)
+				GetSpinBox22.Value = .Rotation(.LayType)
+				GetSpinBox33.Value = .ShiftV(.LayType)
+				GetSpinBox4.Value = .ShiftH(.LayType)
+				StartBackgroundRender()
+			End With
+		End If
+	End Sub
+
+	Private Sub OnLegendItemSelected(ByVal d As Object, ByVal e As System.EventArgs)
+		Dim sf As Integer
+		Dim Shofix As Integer
+		Dim badState As Boolean
+		' Needs _labelCount of at least 23, since slots 0 to 22 are filled below; a smaller count
+		' throws IndexOutOfRangeException here.
+		Dim txtlist(_labelCount - 1) As String
+
+		txtlist(0) = StringTable.ReadString(56122)
+		txtlist(1) = StringTable.ReadString(56356)
+		txtlist(2) = StringTable.ReadString(56441)
+		txtlist(3) = StringTable.ReadString(56571)
+		txtlist(4) = StringTable.ReadString(56648)
+		txtlist(5) = StringTable.ReadString(56679)
+		txtlist(6) = StringTable.ReadString(56758)
+		txtlist(7) = StringTable.ReadString(56809)
+		txtlist(8) = StringTable.ReadString(56894)
+		txtlist(9) = StringTable.ReadString(56939)
+		txtlist(10) = StringTable.ReadString(56986)
+		txtlist(11) = StringTable.ReadString(57033)
+		txtlist(12) = StringTable.ReadString(57080)
+		txtlist(13) = StringTable.ReadString(57169)
+		txtlist(14) = StringTable.ReadString(57232)
+		txtlist(15) = StringTable.ReadString(57301)
+		txtlist(16) = StringTable.ReadString(57372)
+		txtlist(17) = StringTable.ReadString(57447)
+		txtlist(18) = StringTable.ReadString(57540)
+		txtlist(19) = StringTable.ReadString(57774)
+		txtlist(20) = StringTable.ReadString(58008)
+		txtlist(21) = StringTable.ReadString(58144)
+		txtlist(22) = StringTable.ReadString(58249)
+
+		Shofix = GetCheckedListBox1.SelectedIndex + 1
+		' _intArrayA maps a 1-based list position to a TLab index. A value of 0 means the item has
+		' no label, and nothing is loaded. A nonzero value is also used as txtlist(sf - 1), so it
+		' must not exceed 23. For example, position 3 with _intArrayA(3) = 5 loads TLab(5) and
+		' list text txtlist(4).
+		sf = _intArrayA(Shofix)
+		badState = GetCheckedListBox1.GetItemChecked(GetCheckedListBox1.SelectedIndex)
+		If sf > 0 Then
+			Call ChartHelpers.FillComboFromDelimited(ComboBox4, txtlist(sf - 1))
+
+			With _plot.Legend.TLab(sf)
+				If badState = False Then
+					.Show = 0
+					Panel16.Enabled = False
+					GetPanel72.Enabled = False
+				Else
+					.Show = 1
+					' Labels other than index 2, up to index 17, are editable only while groups
+					' are not combined. Label 2 and labels above 17 stay editable whenever they
+					' are shown.
+					If sf <> 2 And sf <= 17 Then
+						Panel16.Enabled = (_plot.CombineGroups = 0)
+						GetPanel72.Enabled = (_plot.CombineGroups = 0)
+					Else
+						Panel16.Enabled = True
+						GetPanel72.Enabled = True
+					End If
+				End If
+
+				If .ShowByGroups = 0 Then
+					GetCheckBox7.Checked = False
+				Else
+					GetCheckBox7.Checked = True
+				End If
+
+				If .CustomFont = 0 Then
+					CheckBox52.Checked = False
+				Else
+					CheckBox52.Checked = True
+				End If
+
+				If .CustomLayout = 0 Then
+					CheckBox42.Checked = False
+				Else
+					CheckBox42.Checked = True
+				End If
+
+				If .CustomTitle = 0 Then
+					GetCheckBox102.Checked = False
+				Else
+					GetCheckBox102.Checked = True
+				End If
+
+				If .CustomWidth = 0 Then
+					CheckBox72.Checked = False
+				Else
+					CheckBox72.Checked = True
+				End If
+
+				If .CustomLength = 0 Then
+					CheckBox62.Checked = False
+				Else
+					CheckBox62.Checked = True
+				End If
+
+				GetComboBox6.SelectedIndex = .ShowSymbols
+				GetComboBox7.SelectedIndex = .LabelOrder
+				GetTextBox14.Text = .CombiningText
+				If .NewColumn = 0 Then
+					GetCheckBox45.Checked = False
+				Else
+					GetCheckBox45.Checked = True
+				End If
+				If .ShowVertSpace = 0 Then
+					GetCheckBox6.Checked = False
+				Else
+					GetCheckBox6.Checked = True
+				End If
+				GetTextBox22.Text = .Title.Text
+				ComboBox4.Text = .TxT.Text
+				SpinBox2.Value = .Width
+				SpinBox3.Value = .Length
+				GetSpinBox23.Value = .VerticalSpace
+				StartBackgroundRender()
+			End With
+		End If
+	End Sub
+
+	Private Sub VerticalLabelChanged(ByVal d As Object, ByVal e As System.EventArgs)
+		Dim SfIndexV As Integer
+		Dim Shofix As Integer
+		Dim badState As Boolean
+
+		Shofix = GetCheckedListBox3.SelectedIndex
+		badState = GetCheckedListBox3.GetItemChecked(Shofix)
+		SfIndexV = _intArrayC(Shofix + 1)
+
+		' Only indices from 1 to NumVLab are loaded. An unmapped entry of 0 is ignored.
+		If SfIndexV <= _plot.Legend.NumVLab And SfIndexV > 0 Then
+			With _plot.Legend.VLab(SfIndexV)
+				' The panel follows the stored Show value rather than the item's checked state.
+				If .Show = 0 Then
+					GetPanel32.Enabled = False
+				Else
+					GetPanel32.Enabled = True
+				End If
+
+				If .CustomFont = 0 Then
+					GetCheckBox410.Checked = False
+				Else
+					GetCheckBox410.Checked = True
+				End If
+
+				If .CustomLayout = 0 Then
+					GetCheckBox37.Checked = False
+				Else
+					GetCheckBox37.Checked = True
+				End If
+
+				If .CustomTitle = 0 Then
+					GetCheckBox11.Checked = False
+				Else
+					GetCheckBox11.Checked = True
+				End If
+
+				If .CustomWidth = 0 Then
+					GetCheckBox22.Checked = False
+				Else
+					GetCheckBox22.Checked = True
+				End If
+
+				If .CustomLength = 0 Then
+					GetCheckBox12.Checked = False
+				Else
+					GetCheckBox12.Checked = True
+				End If
+
+				If .NewColumn = 0 Then
+					GetCheckBox2.Checked = False
+				Else
+					GetCheckBox2.Checked = True
+				End If
+				If .ShowVertSpace = 0 Then
+					GetCheckBox72.Checked = False
+				Else
+					GetCheckBox72.Checked = True
+				End If
+
+				GetTextBox12.Text = .TxT.Text
+				GetTextBox32.Text = .Title.Text
+				GetSpinBox2.Value = .Width
+				GetSpinBox15.Value = .Length
+				GetSpinBox34.Value = .VerticalSpace
+			End With
+		End If
+	End Sub
+
+	Private Sub SymbolLabelChanged(ByVal d As Object, ByVal e As System.EventArgs)
+		Dim SfIndexS As Integer
+		Dim Shofix As Integer
+		Dim badState As Boolean
+
+		Shofix = GetCheckedListBox2.SelectedIndex
+		badState = GetCheckedListBox2.GetItemChecked(Shofix)
+		SfIndexS = _intArrayB(Shofix + 1)
+
+		' Only indices from 1 to NumSLab are loaded.
+		If SfIndexS <= _plot.Legend.NumSLab And SfIndexS > 0 Then
+			With _plot.Legend.SLab(SfIndexS)
+				If badState = False Then
+					.Show = 0
+					GetPanel114.Enabled = False
+				Else
+					.Show = 1
+					GetPanel114.Enabled = True
+				End If
+
+				If .CustomFont = 0 Then
+					GetCheckBox63.Checked = False
+				Else
+					GetCheckBox63.Checked = True
+				End If
+
+				If .CustomLayout = 0 Then
+					GetCheckBox55.Checked = False
+				Else
+					GetCheckBox55.Checked = True
+				End If
+
+				If .CustomTitle = 0 Then
+					GetCheckBox13.Checked = False
+				Else
+					GetCheckBox13.Checked = True
+				End If
+				If .CustomSize = 0 Then
+					GetCheckBox54.Checked = False
+				Else
+					GetCheckBox54.Checked = True
+				End If
+
+				GetTextBox2.Text = .TxT.Text
+				GetTextBox1.Text = .Title.Text
+				If .SymbolSize > 0 Then
+					GetSpinBox11.Value = .SymbolSize
+				Else
+					' A size of zero or less is replaced by 100 and written back into the plot, so
+					' the spin box never receives it.
+					.SymbolSize = 100
+					GetSpinBox11.Value = .SymbolSize
+				End If
+
+				If .NewColumn = 0 Then
+					GetCheckBox34.Checked = False
+				Else
+					GetCheckBox34.Checked = True
+				End If
+				If .ShowVertSpace = 0 Then
+					GetCheckBox8.Checked = False
+				Else
+					GetCheckBox8.Checked = True
+				End If
+				GetSpinBox43.Value = .VerticalSpace
+				' Skipped while _isLoading, so that filling the controls does not trigger a legend
+				' symbol sync.
+				If Not _isLoading Then
+					SyncLegendSymbols()
+				End If
+			End With
+		End If
+	End Sub
+
+	Private Sub ExtraSymbolChanged(ByVal d As Object, ByVal e As System.EventArgs)
+		Dim k As Integer
+
+		k = GetCheckedListBox6.SelectedIndex + 1
+		' ExtraSymbols.Ref is 1-based. The same index selects the group for the symbol image.
+		With _plot.ExtraSymbols.Ref(k)
+			If .Active = 0 Then
+				GetPanel62.Enabled = False
+			Else
+				GetPanel62.Enabled = True
+			End If
+
+			GetTextBox9.Text = .LocationX
+			TextBoxLocationY.Text = .LocationY
+			Call PlotFormFactory.DrawSymbolImage(3, _plot.ExtraSymbols.Group(k), GetSplitButton22.Image)
+		End With
+	End Sub
+
+#End Region
+
+#Region "  Code  "
+	Private Sub RunPlotWork(ByVal d As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+		Dim plpIN As PlotPresets.BAPlotInType
+		Dim plpIO As PlotPresets.BAPlotType
+		' Slot 0 of the argument must hold the BAPlotType and slot 1 the BAPlotInType. Any other
+		' order fails the casts.
+		plpIO = CType(CType(e.Argument(0), PlotPresets.BAPlotType).Clone(), PlotPresets.BAPlotType)
+		plpIN = CType(CType(e.Argument(1), PlotPresets.BAPlotInType).Clone(), PlotPresets.BAPlotInType)
+		Call PlotLayout.Render(plpIN, plpIO, GetBackgroundWorker94)
+	End Sub
+
+	Private Sub RunPlotCompleted(ByVal d As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+		If e.Cancelled <> True Then
+			If _initialized = True Then
+				If Me.WindowState <> FormWindowState.Minimized Then
+					' The image is loaded only for a render that was not cancelled, on an
+					' initialized form that is not minimized.
+					Call ChartHelpers.LoadImageFile(_plotInType.SPL.MetaFileName, GetPictureBox78)
+				End If
+			End If
+			' Counts only renders that were not cancelled.
+			_optionCount = _optionCount + 1
+		End If
+
+		_settingD = 0
+		' A render asked for while this one ran is started now, after _settingD has been cleared.
+		If _settingE = 1 Then Call StartBackgroundRender()
+		If _plotEnabled Then
+			' Runs after the image load above, so the metafile is read before it is removed.
+			If PathHelper.IsEmptyName(_plotInType.SPL.MetaFileName) <> 0 Then
+				Call PathHelper.DelTree(_plotInType.SPL.MetaFileName)
+			End If
+		End If
+	End Sub
+#End Region
+
+End Class
+End Namespace

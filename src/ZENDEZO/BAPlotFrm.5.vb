@@ -1,0 +1,239 @@
+Imports Reporting
+
+Namespace ZENDEZO
+Partial Public NotInheritable Class BAPlotFrm
+    Inherits System.Windows.Forms.Form
+
+#Region "Variable Declaration"
+    Friend WithEvents checkLowerCiLine As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkDiffCiFill As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkLowerCiFill As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkUpperLine As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkUpperCiLine As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkLowerLine As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkDiffLine As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkDiffCiLine As RenlevoControls.CheckBoxNC
+    Friend WithEvents btnLimitsFillFmt As RenlevoControls.ButtonNC
+    Friend WithEvents checkLimitsFill As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkCombineGroups As RenlevoControls.CheckBoxNC
+#End Region
+
+#Region "Form Events"
+    ''' <summary>
+    ''' Subtypes 2, 27 and 29 share one text pair, and any subtype not listed falls to Case Else.
+    ''' This reads only SPL.PlotSubType, so it does not depend on the plot's stored options.
+    ''' </summary>
+    Private Sub SetDefaultSubtypeText()
+        Select Case _plotInType.SPL.PlotSubType
+            Case 3
+                _subtitleText = StringTable.ReadString(46208)
+                _footnoteText = StringTable.ReadString(46311)
+            Case 5
+                _subtitleText = StringTable.ReadString(46441)
+                _footnoteText = StringTable.ReadString(46530)
+            Case 2, 27, 29
+                _subtitleText = StringTable.ReadString(46208)
+                _footnoteText = StringTable.ReadString(46530)
+            Case 4
+                _subtitleText = StringTable.ReadString(46208)
+                _footnoteText = StringTable.ReadString(46657)
+            Case 6
+                _subtitleText = StringTable.ReadString(46778)
+                _footnoteText = StringTable.ReadString(46530)
+            Case 12
+                _subtitleText = StringTable.ReadString(46948)
+                _footnoteText = StringTable.ReadString(46981)
+            Case Else
+                _subtitleText = StringTable.ReadString(47014)
+                _footnoteText = StringTable.ReadString(47146)
+        End Select
+    End Sub
+
+    Private Sub OnFormLoad(ByVal d As Object, ByVal e As EventArgs) Handles MyBase.Load
+        ' Stays 1 while controls are being set up, and is cleared only after all of them are
+        ' initialised and before rendering starts.
+        _loadingFlag = 1
+        _plotInType.SPL.Formtype = _formTypeIndex
+
+        Cursor.Current = Cursors.WaitCursor
+
+        GetCheckBox82.Checked = GlobalSettings.ShowLegend
+        ChartHelpers.ApplyPictureDisplayMode(GlobalSettings.ShowLegend, GetPictureBox78, 0)
+        CurveFitting.AddVideoMenuItems(GetOptionsPanel, GetOrangeButton, GetMenuItem68)
+
+        GetButton66.Visible = (GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test)
+
+        If _plotInType.SPL.ShowNoInt = 0 Then CheckBox06.Visible = False
+
+        If _plotInType.SPL.ShowAlpha = 0 Then
+            Label02.Visible = False
+            SpinBox03.Visible = False
+            SpinBox04.Visible = False
+            SpinBox01.Visible = False
+            SpinBox05.Visible = False
+        End If
+
+        If _plotInType.SPL.GraphicsInitType = 1 Then
+            CurveFitting.UniqueNameCounter += 1
+            With GetCheckBox74
+                .Visible = GlobalSettings.IsSelectionActive
+                .Checked = GlobalSettings.IsPrinting
+                .Text = GlobalSettings.LocalizedTextTwo
+            End With
+            ' Each init type gets its own unique metafile name. The file is deleted on closing
+            ' when _settingD is 0.
+            _plotInType.SPL.MetaFileName = CurveFitting.GenerateUniqueName("BAPlot.emf")
+
+
+            'If this is the first run of the form, then set the subtype = default subtype
+            If _plotInType.InString = "" Then
+                _plot.SetDefaultOptions(_plotInType.SPL.PlotSubType, _plotInType.SPL.Agr)
+                _plotInType.InString = _plot.SaveToString()
+            End If
+
+            _plot.PlotSubType = _plotInType.SPL.PlotSubType
+            SetDefaultSubtypeText()
+
+            ' The stored options replace the defaults, while the subtitle and footnote come from
+            ' the subtype.
+            _plot.LoadFromString(_plotInType.InString)
+            PlotPresets.BuildPlotInput(_plot.Ex, _plotInType)
+
+            get_ButtonSlot31.Visible = True
+            GetButton86.Text = "Click to discontinue the Input columns"
+
+        ElseIf _plotInType.SPL.GraphicsInitType = 2 Then
+            With GetCheckBox74
+                .Visible = True
+                .Checked = False
+                .Text = GlobalSettings.LocalizedTextOne
+            End With
+
+            _plotInType.SPL.MetaFileName = CurveFitting.GenerateUniqueName("BAPlotGP.emf")
+            _plot.PlotSubType = _plotInType.SPL.PlotSubType
+
+            'If this is the first run of the form, then set the subtype = default subtype
+            If _plotInType.InString = "" Then
+                _plot.SetDefaultOptions(_plotInType.SPL.PlotSubType, _plotInType.SPL.Agr)
+                _plotInType.InString = _plot.SaveToString()
+            End If
+
+            SetDefaultSubtypeText()
+
+            _plot.LoadFromString(_plotInType.InString)
+
+            get_ButtonSlot31.Visible = False
+            GetButton86.Text = "Column Assignment Done"
+        Else
+            ' In this branch defaults are applied every time, and no stored string is loaded.
+            _plot.PlotSubType = _plotInType.SPL.PlotSubType
+            _plot.SetDefaultOptions(_plotInType.SPL.PlotSubType, _plotInType.SPL.Agr)
+            SetDefaultSubtypeText()
+            PlotPresets.BuildPlotInput(_plot.Ex, _plotInType)
+
+            get_ButtonSlot31.Visible = True
+            GetButton86.Text = "Click to discontinue the Input columns"
+        End If
+        AxisHelper.SetAxisLabels(_plot.Axis, _plotInType.SPL.Labels)
+
+        ' This follows the slot button, so it must come after the branch that sets that button's
+        ' visibility.
+        GetThirdHeadingLine.Visible = get_ButtonSlot31.Visible
+
+        _statusText = "BAPlot"
+
+        LocalizeCaptions()
+        MoveTabControlsToPanel()
+        StyleMapper.AttachHoverHandlers(Me, StyleMapper.ControlPosition.Primary)
+        ImageFactory.ApplyFormStyle(Me, True)
+
+        ' Images are shrunk to 0.7 before InitializeControls runs.
+        btnLimitsFillFmt.Image = ImageFactory.ScaleImage(btnLimitsFillFmt.Image, 0.7, False)
+        GetButton96.Image = ImageFactory.ScaleImage(GetButton96.Image, 0.7, False)
+        GetButton94.Image = ImageFactory.ScaleImage(GetButton94.Image, 0.7, False)
+        GetButton98.Image = ImageFactory.ScaleImage(GetButton98.Image, 0.7, False)
+        InitializeControls()
+
+        BackColor = GlobalSettings.DefaultBorder.FormBackground
+        ImageFactory.InitializeFormSize(Me, 957, 790, 618, 790, GetSplitContainer72.SplitterDistance, ImageFactory.ScaleFactor(404))
+
+        ' Splitter sizes are set only on the first load, so later loads keep what the user set.
+        ' _savedSplitterDistance is read again by the Resize handler.
+        If Not _initialized Then
+            _defaultSplitterDistance = ImageFactory.ScaleFactor(605)
+            _savedSplitterDistance = _defaultSplitterDistance
+            GetMainSplitContainer.SplitterDistance = _defaultSplitterDistance
+            GetSideSplitContainer.SplitterDistance = ImageFactory.ScaleFactor(117)
+
+            GetMainSplitContainer.IsSplitterFixed = False
+            GetSideSplitContainer.IsSplitterFixed = True
+
+            GetSplitContainer72.IsSplitterFixed = False
+            GetSplitContainer72.Panel1MinSize = GlobalSettings.DefaultUpdateCheckDays
+            GetSplitContainer72.Panel2MinSize = 0
+
+            ' On scaled displays the shape is rescaled, and child controls are shifted down by the
+            ' combo height plus 2.
+            If GlobalSettings.CurrentUserInfo.IsScaled Then
+                GetRectangleShape76.Location = New Point(ImageFactory.ScaleFactor(GetRectangleShape76.Left), ImageFactory.Get(GetRectangleShape76.Top) + 1)
+                GetRectangleShape76.Size = New Size(ImageFactory.ScaleFactor(GetRectangleShape76.Width), ImageFactory.Get(GetRectangleShape76.Height))
+                ImageFactory.OffsetChildControls(Me, get_ComboBoxNC9.Height + 2)
+            End If
+        End If
+
+        ' Set after the first-load block, so that block runs once per form instance.
+        _initialized = True
+        _loadingFlag = 0
+
+        StartBackgroundRender()
+        Cursor.Current = Cursors.Default
+    End Sub
+    Private Sub OnFormClosing(ByVal d As Object, ByVal e As EventArgs) Handles Me.FormClosing
+        ' Hides the form and processes pending messages, so the window disappears before settings
+        ' are saved.
+        Me.Hide()
+        Application.DoEvents()
+        ' Closing the second page can change PlotHeight, so the value is saved here and restored
+        ' afterwards.
+        Dim tmpActiveReportLoaded As Integer = GlobalSettings.PlotHeight
+
+        AppHost.Forms.GetSecondPage().Close()
+
+
+        GlobalSettings.PlotHeight = tmpActiveReportLoaded
+
+
+        ImageFactory.SaveFormSize(Me, GetSplitContainer72.SplitterDistance)
+
+        ImageFactory.WriteSetting(ImageFactory.GridArea.Default2, "Transfer", "Transfer to Graph", GlobalSettings.PlotHeight, True)
+        _plotEnabled = True
+        ' Asks a running background render to stop. Cancellation is asynchronous, so the worker
+        ' may still be running after this point.
+        If _settingD = 1 Then GetBackgroundWorker94.CancelAsync()
+
+        If Not PathHelper.IsEmptyName(_plotInType.SPL.MetaFileName) = Nothing Then
+            'Delete Temporary Metafiles
+            If _settingD = 0 Then PathHelper.DeleteFile(_plotInType.SPL.MetaFileName)
+        End If
+
+    End Sub
+    Private Sub FormSizeChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Resize
+        ChartHelpers.SetSplitPanelCollapse(_savedSplitterDistance, GetMainSplitContainer)
+        ChartHelpers.UpdateSplitFixedPanel(GetSplitContainer72)
+    End Sub
+    ''' <summary>
+    ''' Help is chosen by GraphicsInitType and is shown after focus moves to the orange button.
+    ''' </summary>
+    Private Sub OnFormShown(ByVal d As Object, ByVal e As EventArgs) Handles Me.Shown
+        Dim tempvar As Boolean = _orangeButton.Focus()
+        'Show Form Help
+        AppHost.Forms.GetInformationForm().ShowFormHelp(_plotInType.SPL.GraphicsInitType, Me)
+    End Sub
+#End Region 'Form Events
+
+#Region "Designer Maintained Methods"
+
+#End Region 'Designer Maintained Methods
+
+End Class
+End Namespace

@@ -1,0 +1,60 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class BarChart3DFrm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents LabelControl01 As RenlevoControls.LabelNC
+    Friend WithEvents SplitButtonControl01 As RenlevoControls.SplitButton
+    Friend WithEvents LabelControl02 As RenlevoControls.LabelNC
+    Friend WithEvents HeadingUnderline01 As RenlevoControls.HeadingUnderline
+    Friend WithEvents CheckBoxControl01 As RenlevoControls.CheckBoxNC
+    Friend WithEvents CheckBoxControl02 As RenlevoControls.CheckBoxNC
+    Friend WithEvents PanelControl01 As RenlevoControls.PanelNC
+    Friend WithEvents PanelControl02 As RenlevoControls.PanelNC
+    Friend WithEvents SpinBoxControl01 As RenlevoControls.SpinBoxNC
+    Friend WithEvents LabelControl03 As RenlevoControls.LabelNC
+    Friend WithEvents SpinBoxControl02 As RenlevoControls.SpinBoxNC
+    Friend WithEvents LabelControl04 As RenlevoControls.LabelNC
+    Friend WithEvents SplitButtonControl02 As RenlevoControls.SplitButton
+    Friend WithEvents LabelControl05 As RenlevoControls.LabelNC
+    Friend WithEvents SplitButtonControl03 As RenlevoControls.SplitButton
+    Friend WithEvents LabelControl06 As RenlevoControls.LabelNC
+    Friend WithEvents PanelControl03 As RenlevoControls.PanelNC
+    Friend WithEvents SpinBoxControl03 As RenlevoControls.SpinBoxNC
+    Friend WithEvents LabelControl07 As RenlevoControls.LabelNC
+    Friend WithEvents SpinBoxControl04 As RenlevoControls.SpinBoxNC
+    Friend WithEvents LabelControl08 As RenlevoControls.LabelNC
+    Friend WithEvents SplitButtonControl04 As RenlevoControls.SplitButton
+    Friend WithEvents LabelControl09 As RenlevoControls.LabelNC
+    Friend WithEvents SplitButtonControl05 As RenlevoControls.SplitButton
+    Friend WithEvents LabelControl10 As RenlevoControls.LabelNC
+    Friend WithEvents CheckBoxControl03 As RenlevoControls.CheckBoxNC
+    Friend WithEvents CheckBoxControl04 As RenlevoControls.CheckBoxNC
+    Friend WithEvents HeadingUnderline02 As RenlevoControls.HeadingUnderline
+    Friend WithEvents PanelLabelTop01 As RenlevoControls.PanelLabelTop
+    Friend WithEvents PanelControl04 As RenlevoControls.PanelNC
+    Friend WithEvents LabelControl11 As RenlevoControls.LabelNC
+    Friend WithEvents RadioButtonControl01 As RenlevoControls.RadioButtonNC
+    Friend WithEvents SpinBoxControl05 As RenlevoControls.SpinBoxNC
+    Friend WithEvents SpinBoxControl06 As RenlevoControls.SpinBoxNC
+    Friend WithEvents LabelControl12 As RenlevoControls.LabelNC
+    Friend WithEvents RadioButtonControl02 As RenlevoControls.RadioButtonNC
+    Friend WithEvents LabelControl13 As RenlevoControls.LabelNC
+    Friend WithEvents LabelControl14 As RenlevoControls.LabelNC
+    Friend WithEvents HeadingUnderline03 As RenlevoControls.HeadingUnderline
+    Friend WithEvents CheckBoxControl05 As RenlevoControls.CheckBoxNC
+    Friend WithEvents PanelControl05 As RenlevoControls.PanelNC
+    Friend WithEvents LabelControl15 As RenlevoControls.LabelNC
+    Friend WithEvents LabelControl16 As RenlevoControls.LabelNC
+    Friend WithEvents LabelControl17 As RenlevoControls.LabelNC
+    Friend WithEvents SpinBoxControl07 As RenlevoControls.SpinBoxNC
+    Friend WithEvents SpinBoxControl08 As RenlevoControls.SpinBoxNC
+    Friend WithEvents LabelControl18 As RenlevoControls.LabelNC
+    Friend WithEvents LabelControl19 As RenlevoControls.LabelNC
+    Friend WithEvents HeadingUnderline04 As RenlevoControls.HeadingUnderline
+    Friend WithEvents SpinBoxControl09 As RenlevoControls.SpinBoxNC
+    Friend WithEvents LabelControl20 As RenlevoControls.LabelNC
+    Friend WithEvents PanelControl06 As RenlevoControls.PanelNC
+    Friend WithEvents ButtonControl01 As RenlevoControls.ButtonNC
+    Friend WithEvents ButtonControl02 As RenlevoControls.ButtonNC
+End Class
+End Namespace

@@ -1,0 +1,389 @@
+Imports RenlevoControls
+Imports Reporting
+
+Namespace ZENDEZO
+Partial Public NotInheritable Class BarChart3DFrm
+    Inherits Form
+
+#Region "ButtonClick"
+    Private Sub OnChartItemClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+        Dim DontRecurse As Boolean = True
+        ' Clicks that arrive before the handlers are marked as wired return here. They open no
+        ' dialog and cause no redraw.
+        If _eventsWired = False Then
+            Exit Sub
+        End If
+
+        Dim i As Integer
+        Dim j As Integer
+        Dim m As Integer
+        Dim n As Integer
+        Dim r As Button
+
+
+        ' The sender must be a Button, or the cast throws. Cases are tested in order and only the
+        ' first match runs. A second case with the same button name would therefore never be
+        ' reached.
+        Select Case CType(sender, Button).Name
+
+#Region "Tab 2"
+
+#Region "Labs Start"
+
+            Case get_CancelButton().Name
+                ' ActiveTopicId is set before each dialog opens, so the value for that button is
+                ' current while the dialog runs.
+                ActiveTopicId = 101
+                AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank0, 0, StringTable.ReadString(47473), Chart.Labs.Title1(3), FormType)
+
+            Case get_CloseButton().Name
+                ActiveTopicId = 102
+                AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank0, 0, StringTable.ReadString(47510), Chart.Labs.Title2(3), FormType)
+
+            Case get_PrintButton().Name
+                ActiveTopicId = 103
+                AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank0, 0, StringTable.ReadString(47547), Chart.Labs.Title1(2), FormType)
+
+            Case get_ApplyButton().Name
+                ActiveTopicId = 104
+                AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank0, 0, StringTable.ReadString(47590), Chart.Labs.Title2(2), FormType)
+
+
+            Case GetButton03().Name
+                ActiveTopicId = 109
+                AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank2, 2, StringTable.ReadString(76580), Chart.Axis(0).Label, FormType)
+
+            Case GetButton01().Name
+                ActiveTopicId = 110
+                AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank2, 2, StringTable.ReadString(76651), Chart.Axis(1).Label, FormType)
+
+            Case GetButton07().Name
+                ActiveTopicId = 111
+                ' The caption is built from three parts with LabelTexts in the middle. Axes 3 and
+                ' 2 use LabelTexts(7) and axis 4 uses LabelTexts(8), so reordering LabelTexts
+                ' changes these captions.
+                AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank1, 0, StringTable.ReadString(76720) & LabelTexts(7) & StringTable.ReadString(49740), Chart.Axis(3).Label, FormType)
+
+            Case GetButton05().Name
+                ActiveTopicId = 112
+                AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank1, 0, StringTable.ReadString(76731) & LabelTexts(7) & StringTable.ReadString(49740), Chart.Axis(2).Label, FormType)
+
+            Case GetButton13().Name
+                ActiveTopicId = 119
+                AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank3, 0, StringTable.ReadString(76731) & LabelTexts(8) & StringTable.ReadString(49740), Chart.Axis(4).Label, FormType)
+
+            Case GetHelpButton().Name
+                ActiveTopicId = 113
+                ' Reference labels use target Rank5 with 13 for axes 0 and 1, and Rank4 or Rank6
+                ' with 3 for axes 2 to 4. The target and number must be kept together when copying
+                ' a case.
+                AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank5, 13, StringTable.ReadString(76744), Chart.Axis(0).Ref.Label, FormType)
+
+            Case GetPrintButton().Name
+                ActiveTopicId = 114
+                AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank5, 13, StringTable.ReadString(76835), Chart.Axis(1).Ref.Label, FormType)
+
+            Case GetButton3().Name
+                ActiveTopicId = 115
+                AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank4, 3, StringTable.ReadString(76720) & LabelTexts(7) & StringTable.ReadString(76924), Chart.Axis(3).Ref.Label, FormType)
+
+            Case GetButton5().Name
+                ActiveTopicId = 116
+                AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank4, 3, StringTable.ReadString(76731) & LabelTexts(7) & StringTable.ReadString(76924), Chart.Axis(2).Ref.Label, FormType)
+
+            Case GetSlot41().Name
+                ActiveTopicId = 120
+                AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank6, 3, StringTable.ReadString(76731) & LabelTexts(8) & StringTable.ReadString(76924), Chart.Axis(4).Ref.Label, FormType)
+
+            Case GetButton4().Name
+                ActiveTopicId = 117
+                AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank7, 3, StringTable.ReadString(48201), Chart.Legend.Label, FormType)
+
+            Case GetButton6().Name
+                ActiveTopicId = 118
+                AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank7, 3, StringTable.ReadString(48244), Chart.Legend.Label2, FormType)
+
+            ' Each text-format case follows the same sequence. It reads the button into r, passes
+            ' r to the dialog, and then stores r back through the setter. The getter and setter
+            ' must stay paired for each case.
+            Case GetButtonNC5().Name
+                ActiveTopicId = 1
+                r = GetButtonNC5()
+                AxisHelper.TextLineFormUsed(r, Chart.Labs.Title1(3), StringTable.ReadString(48287), FormType)
+                SetButtonNC5(CType(r, ButtonNC))
+
+            Case GetButtonNC7().Name
+                ActiveTopicId = 2
+                r = GetButtonNC7()
+                AxisHelper.TextLineFormUsed(r, Chart.Labs.Title2(3), StringTable.ReadString(48354), FormType)
+                SetButtonNC7(CType(r, ButtonNC))
+
+            Case get_OkButton().Name
+                ActiveTopicId = 3
+                r = get_OkButton()
+                AxisHelper.TextLineFormUsed(r, Chart.Labs.Title1(2), StringTable.ReadString(48421), FormType)
+                set_OkButton(CType(r, ButtonNC))
+
+            Case GetButtonNC6().Name
+                ActiveTopicId = 4
+                r = GetButtonNC6()
+                AxisHelper.TextLineFormUsed(r, Chart.Labs.Title2(2), StringTable.ReadString(48494), FormType)
+                SetButtonNC6(CType(r, ButtonNC))
+
+            Case GetButton52().Name
+                ActiveTopicId = 9
+                r = GetButton52()
+                AxisHelper.TextLineFormUsed(r, Chart.Legend.Label, StringTable.ReadString(48847), FormType)
+                SetButton5(CType(r, ButtonNC))
+
+            Case GetButton7().Name
+                ActiveTopicId = 34
+                r = GetButton7()
+                AxisHelper.TextLineFormUsed(r, Chart.Legend.Label2, StringTable.ReadString(48910), FormType)
+                SetButton7(CType(r, ButtonNC))
+
+            Case GetPreviewButton().Name
+                ActiveTopicId = 10
+                r = GetPreviewButton()
+                AxisHelper.TextLineFormUsed(r, Chart.Axis(0).Ref.Label, StringTable.ReadString(76971), FormType)
+                SetPreviewButton(CType(r, ButtonNC))
+
+            Case GetButton32().Name
+                ActiveTopicId = 61
+                r = GetButton32()
+                AxisHelper.TextLineFormUsed(r, Chart.DataLabel, StringTable.ReadString(52164), FormType)
+                SetButton3(CType(r, ButtonNC))
+
+            Case GetCloseButton().Name
+                ActiveTopicId = 11
+                r = GetCloseButton()
+                AxisHelper.TextLineFormUsed(r, Chart.Axis(1).Ref.Label, StringTable.ReadString(77082), FormType)
+                SetCloseButton(CType(r, ButtonNC))
+
+            Case GetButton42().Name
+                ActiveTopicId = 12
+                r = GetButton42()
+                AxisHelper.TextLineFormUsed(r, Chart.Axis(3).Ref.Label, StringTable.ReadString(76720) & LabelTexts(7) & StringTable.ReadString(77191), FormType)
+                SetButton42(CType(r, ButtonNC))
+
+            Case GetButton62().Name
+                ActiveTopicId = 13
+                r = GetButton62()
+                AxisHelper.TextLineFormUsed(r, Chart.Axis(2).Ref.Label, StringTable.ReadString(76731) & LabelTexts(7) & StringTable.ReadString(77191), FormType)
+                SetButton6(CType(r, ButtonNC))
+
+            Case GetSlot42().Name
+                ActiveTopicId = 60
+                r = GetSlot42()
+                AxisHelper.TextLineFormUsed(r, Chart.Axis(4).Ref.Label, StringTable.ReadString(76731) & LabelTexts(8) & StringTable.ReadString(77191), FormType)
+                SetSlot42(CType(r, ButtonNC))
+
+            Case GetButton04().Name
+                ActiveTopicId = 14
+                r = GetButton04()
+                AxisHelper.TextLineFormUsed(r, Chart.Axis(0).Label, StringTable.ReadString(77258), FormType)
+                SetButton04(CType(r, ButtonNC))
+
+            Case GetButton02().Name
+                ActiveTopicId = 15
+                r = GetButton02()
+                AxisHelper.TextLineFormUsed(r, Chart.Axis(1).Label, StringTable.ReadString(77359), FormType)
+                SetButton02(CType(r, ButtonNC))
+
+            Case GetButton08().Name
+                ActiveTopicId = 16
+                r = GetButton08()
+                AxisHelper.TextLineFormUsed(r, Chart.Axis(3).Label, StringTable.ReadString(76720) & LabelTexts(7) & StringTable.ReadString(49767), FormType)
+                SetButton08(CType(r, ButtonNC))
+
+            Case GetButton06().Name
+                ActiveTopicId = 17
+                r = GetButton06()
+                AxisHelper.TextLineFormUsed(r, Chart.Axis(2).Label, StringTable.ReadString(76731) & LabelTexts(7) & StringTable.ReadString(49767), FormType)
+                SetButton06(CType(r, ButtonNC))
+
+            Case GetButton2().Name
+                ActiveTopicId = 18
+                r = GetButton2()
+                AxisHelper.TextLineFormUsed(r, Chart.Axis(4).Label, StringTable.ReadString(76731) & LabelTexts(8) & StringTable.ReadString(49767), FormType)
+                SetButton23(CType(r, ButtonNC))
+
+            Case GetBtnGLabelFont().Name
+                ActiveTopicId = 19
+                r = GetBtnGLabelFont()
+                AxisHelper.TextLineFormUsed(r, Chart.Legend.GLab(0).TxT, StringTable.ReadString(49581), FormType)
+                SetBtnGLabelFont(CType(r, ButtonNC))
+
+            Case GetBtnGLabelFontI().Name
+                ActiveTopicId = 21
+                ' The selected list row is mapped through GroupOrder to the group whose label is
+                ' edited. Example: list index 2 reads GroupOrder(3), and that group number also
+                ' goes into the dialog caption.
+                i = Chart.Legend.GroupOrder(GetListBoxGroupLegend().SelectedIndex + 1)
+                r = GetBtnGLabelFontI()
+                AxisHelper.TextLineFormUsed(r, Chart.Legend.GLab(i).TxT, StringTable.ReadString(49713) & i.ToString() & StringTable.ReadString(49767), FormType)
+                SetBtnGLabelFontI(CType(r, ButtonNC))
+
+            Case GetFontButton().Name
+                ActiveTopicId = 201
+                r = GetFontButton()
+                ' The first argument and the axis's Line and Tick objects are passed on each call.
+                ' The trailing 0 is used for axes 0 and 1, and 1 for axes 2 to 4.
+                AxisHelper.LineFormUsed(0, r, Chart.Axis(0).Line, Chart.Axis(0).TickMajor, StringTable.ReadString(77458), 0, FormType)
+                SetFontButton(CType(r, ButtonNC))
+
+            Case GetCancelButton().Name
+                ActiveTopicId = 202
+                r = GetCancelButton()
+                AxisHelper.LineFormUsed(0, r, Chart.Axis(0).Line, Chart.Axis(0).TickMinor, StringTable.ReadString(77537), 0, FormType)
+                SetCancelButton(CType(r, ButtonNC))
+
+            Case GetColorButton().Name
+                ActiveTopicId = 203
+                r = GetColorButton()
+                AxisHelper.LineFormUsed(0, r, Chart.Axis(1).Line, Chart.Axis(1).TickMajor, StringTable.ReadString(77616), 0, FormType)
+                SetColorButton(CType(r, ButtonNC))
+
+            Case GetOkButton().Name
+                ActiveTopicId = 204
+                r = GetOkButton()
+                AxisHelper.LineFormUsed(0, r, Chart.Axis(1).Line, Chart.Axis(1).TickMinor, StringTable.ReadString(77695), 0, FormType)
+                SetOkButton(CType(r, ButtonNC))
+
+            Case GetButton1().Name
+                ActiveTopicId = 205
+                r = GetButton1()
+                AxisHelper.LineFormUsed(0, r, Chart.Axis(3).Line, Chart.Axis(3).TickMajor, StringTable.ReadString(77774) & LabelTexts(7) & StringTable.ReadString(77789), 1, FormType)
+                SetButton1(CType(r, ButtonNC))
+
+            Case GetButton22().Name
+                ActiveTopicId = 207
+                r = GetButton22()
+                AxisHelper.LineFormUsed(0, r, Chart.Axis(2).Line, Chart.Axis(2).TickMajor, StringTable.ReadString(77810) & LabelTexts(7) & StringTable.ReadString(77789), 1, FormType)
+                SetButton22(CType(r, ButtonNC))
+
+            Case GetSlot39().Name
+                ActiveTopicId = 225
+                r = GetSlot39()
+                AxisHelper.LineFormUsed(0, r, Chart.Axis(4).Line, Chart.Axis(4).TickMajor, StringTable.ReadString(76731) & LabelTexts(8) & StringTable.ReadString(77825), 1, FormType)
+                SetSlot39(CType(r, ButtonNC))
+
+            Case GetResetButton().Name
+                ActiveTopicId = 209
+                AxisHelper.FormatVarUsed(StringTable.ReadString(77858), Chart.Axis(0).Ref.Format, FormType)
+
+            Case GetExportButton().Name
+                ActiveTopicId = 210
+                AxisHelper.FormatVarUsed(StringTable.ReadString(77927), Chart.Axis(1).Ref.Format, FormType)
+
+            ' Both buttons open the same dialog. It covers axes 0 and 1 together along with their
+            ' major and minor flags.
+            Case GetBrowseButton().Name, GetApplyButton().Name
+                ActiveTopicId = 218
+                AxisHelper.LogScale(Chart.Axis(0), Chart.Axis(1), _axis01MajorEnabled, _axis01MinorEnabled, StringTable.ReadString(77994), FormType, False)
+
+#End Region
+
+#Region "Bars"
+
+            Case GetBtnConnectBetweenGroupsLines().Name
+                ActiveTopicId = 561
+                ' The connecting lines and the bar border are edited against the fill groups. The
+                ' bar line is edited against the symbol groups.
+                AxisHelper.ShowLineFormDialog(StringTable.ReadString(78079), Chart.BarS.ConnectBetweenMeans.Line, Chart.BarS.ConnectBetweenMeans.LineAddEnds, True, StringTable.ReadString(78124), Enums._SourceType.Fills, Chart.BarS.FillGroups, FormType)
+
+            Case get_ButtonThird().Name
+                ActiveTopicId = 557
+                AxisHelper.ShowLineFormDialog(StringTable.ReadString(78149), Chart.BarS.Border.Line, Chart.BarS.Border.LineAddEnds, True, StringTable.ReadString(78172), Enums._SourceType.Fills, Chart.BarS.FillGroups, FormType)
+
+            Case get_ButtonFirst().Name
+                ActiveTopicId = 558
+                AxisHelper.ShowLineFormDialog(StringTable.ReadString(78191), Chart.BarS.Line.Line, Chart.BarS.Line.LineAddEnds, True, StringTable.ReadString(9382), Enums._SourceType.Symbols, Chart.BarS.SymGroups, FormType)
+
+            Case get_ButtonFourth().Name
+                ActiveTopicId = 559
+                ' Symbols and fills are edited per group through the group collections rather than
+                ' per bar.
+                AxisHelper.ShowSymbolFormatDialog(StringTable.ReadString(52278), Chart.BarS.SymGroups, FormType)
+
+            Case get_ButtonSecond().Name
+                ActiveTopicId = 560
+                AxisHelper.ShowFillDialog(StringTable.ReadString(78172), Chart.BarS.FillGroups, FormType)
+
+#End Region
+
+#End Region
+
+#Region "Data"
+
+            ' The list is 0-based and GroupOrder is read from 1, so j is the GroupOrder slot of
+            ' the selected row. A j of 0 (no selection) or 1 (top row) leaves the order unchanged.
+            Case GetButton23().Name
+                j = GetListBoxGroupLegend().SelectedIndex + 1
+                Select Case j
+                    Case 0, 1
+                    Case Else
+                        ' Anything that reads _isDirty while the list is rebuilt sees False. The
+                        ' flag is set to True only after the new order has been shown.
+                        _isDirty = False
+                        ' This moves the selected group up one place. FillLegendItems then
+                        ' reselects list index j - 2, which is where the moved group now sits.
+                        ' Example: list index 3 gives j = 4, swaps slots 4 and 3, and reselects
+                        ' index 2.
+                        SpecialFunctions.SwapVar(Chart.Legend.GroupOrder(j), Chart.Legend.GroupOrder(j - 1))
+                        FillLegendItems(j - 2)
+                        _isDirty = True
+                End Select
+
+            Case GetButton12().Name
+                m = Chart.NumSyms
+                n = GetListBoxGroupLegend().SelectedIndex + 1
+                ' An n equal to NumSyms is the bottom row and is left alone. Any other n swaps
+                ' slots n and n + 1.
+                Select Case n
+                    Case m
+                    Case Else
+                        _isDirty = False
+                        SpecialFunctions.SwapVar(Chart.Legend.GroupOrder(n), Chart.Legend.GroupOrder(n + 1))
+                        ' Reselects list index n, the row the moved group now occupies. Example:
+                        ' list index 1 gives n = 2, swaps slots 2 and 3, and reselects index 2.
+                        FillLegendItems(n)
+                        _isDirty = True
+                End Select
+
+            Case GetSecondaryButton().Name
+                ' PerformClick raises that button's Click only when the button can be selected,
+                ' meaning it is enabled and visible. The chart is still redrawn below either way.
+                Call GetClickButton().PerformClick()
+
+            Case get_ButtonControl02().Name
+                ' This reloads the layout values and does not apply defaults; the redraw below
+                ' shows the result.
+                LoadLayoutValues(False)
+
+            Case GetPrimaryButton().Name
+                ApplyDefaultSettings(False)
+
+            Case get_ButtonControl01().Name
+                ApplyAlternateSettings(False)
+
+#End Region
+
+        End Select
+
+        ' DontRecurse is True in every path here. So every click that reaches this point redraws
+        ' the chart, including the reorder buttons, the forwarded click and a name that matches no
+        ' case.
+        If DontRecurse = True Then
+            RenderChart(False)
+        End If
+
+    End Sub
+
+
+#End Region
+
+
+End Class
+End Namespace

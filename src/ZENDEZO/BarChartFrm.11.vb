@@ -1,0 +1,211 @@
+Imports Reporting
+Imports Reporting.LegendStructures
+Imports Reporting.BarChartRenderer
+
+Namespace ZENDEZO
+    Partial Public NotInheritable Class BarChartFrm
+        Inherits System.Windows.Forms.Form
+
+
+        ''' <summary>
+        ''' Saves the current chart settings to a file the user picks. Nothing is written if the
+        ''' dialog is dismissed.
+        ''' </summary>
+        Private Sub SaveChartFile(ByVal sender As System.Object, ByVal e As System.EventArgs)
+            Dim Frm As New SaveFileDialog
+
+            With Frm
+                ' Plot kinds not listed here leave Filter and Title at their defaults.
+                Select Case Chart.PlotType
+                    Case PlotKind.First, PlotKind.Third, PlotKind.Fourth
+                        ' This picks the same two-factor text as the Second branch, written with
+                        ' <> and the branches swapped.
+                        .Filter = StringTable.ReadString(88587) & (If(Chart.NumFactors <> 2, StringTable.ReadString(50523), StringTable.ReadString(78260))) & StringTable.ReadString(78285) & _textC & Chart.NumFactors & StringTable.ReadString(78322) & _textC & Chart.NumFactors
+                        .Title = StringTable.ReadString(88655) & (If(Chart.NumFactors = 2, StringTable.ReadString(78260), StringTable.ReadString(50523))) & StringTable.ReadString(78376)
+                    Case PlotKind.Second
+                        .Filter = _textA & (If(Chart.NumFactors = 2, StringTable.ReadString(78260), StringTable.ReadString(50523))) & StringTable.ReadString(78285) & _textC & Chart.NumFactors & StringTable.ReadString(78322) & _textC & Chart.NumFactors
+                        .Title = StringTable.ReadString(78459) & _textA & (If(Chart.NumFactors = 2, StringTable.ReadString(78260), StringTable.ReadString(50523))) & StringTable.ReadString(78376)
+                End Select
+
+                ' The suggested name carries the factor count and a running counter, which goes up
+                ' after each save.
+                .FileName = _textD & Chart.NumFactors & StringTable.ReadString(78470) & GlobalSettings.MinimumTrialCount
+                .InitialDirectory = GlobalSettings.CategoryNameFormat
+                If .ShowDialog = DialogResult.OK Then
+                    ' Remembers the chosen folder so the next save dialog opens there.
+                    GlobalSettings.CategoryNameFormat = PathHelper.GetFolder(.FileName)
+                    ' Incremented only after OK, so a cancelled dialog reuses the same suggested
+                    ' name next time.
+                    GlobalSettings.MinimumTrialCount += 1
+
+                    ' False overwrites an existing file instead of appending to it.
+                    Dim Writer As New System.IO.StreamWriter(Frm.FileName, False)
+                    ' The serialized chart passes through Encode before writing, so the file holds
+                    ' the encoded form, not the raw Serialize text.
+                    Writer.Write(FormatTextConverter.Encode(Chart.Serialize))
+                    Writer.Close()
+                End If
+
+            End With
+        End Sub
+
+        Private Sub CancelClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+            _isDirty = False
+            ' Cancel stores the current serialized chart into BoxPlot.InString before closing.
+            BoxPlot.InString = Chart.Serialize
+            Close()
+        End Sub
+
+        Private Sub ConfirmClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+            _isDirty = True
+            Close()
+        End Sub
+
+        Private Sub ShowPlotHint(ByVal sender As System.Object, ByVal e As System.EventArgs)
+            Dim HelpString As String
+
+            ' Plot kinds with no case here open no help topic.
+            Select Case Chart.PlotType
+                Case PlotKind.First
+                    HelpString = StringTable.ReadString(78473)
+                    HelpLauncher.OpenHelpTopic(HelpString, 0)
+                Case PlotKind.Third, PlotKind.Fourth
+                    HelpString = StringTable.ReadString(78490)
+                    HelpLauncher.OpenHelpTopic(HelpString, 0)
+                Case PlotKind.Second
+                    HelpString = StringTable.ReadString(55222)
+                    HelpLauncher.OpenHelpTopic(HelpString, 0)
+            End Select
+        End Sub
+
+        Private Sub ShowDefaultHint(ByVal sender As Object, ByVal e As System.EventArgs)
+            Dim HelpString As String = StringTable.ReadString(55222)
+            HelpLauncher.OpenHelpTopic(HelpString, 0)
+        End Sub
+
+        Private Sub OnSplitButtonSelected(ByVal sender As Object, ByVal e As System.EventArgs)
+            Dim Spin As RenlevoControls.SplitButton = CType(sender, RenlevoControls.SplitButton)
+            Dim ControlString As String = DirectCast(Spin, Control).Name
+        End Sub
+
+        Private Sub OnSplitButtonIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+            Dim Spin As RenlevoControls.SplitButton = CType(sender, RenlevoControls.SplitButton)
+            ' SelectedIndex is shifted by one: the first entry gives 1.
+            Dim ColorToGet As Integer = Spin.SelectedIndex + 1
+            Dim ControlString As String = DirectCast(Spin, Control).Name
+
+            ' Redraws even though the chosen value is not applied here.
+            StartRedraw()
+        End Sub
+
+        Private Sub OnSplitButtonRefreshed(ByVal sender As Object, ByVal e As System.EventArgs)
+            Dim Spin As RenlevoControls.SplitButton = CType(sender, RenlevoControls.SplitButton)
+            Dim ControlString As String = DirectCast(Spin, Control).Name
+
+            StartRedraw()
+        End Sub
+
+        Private Sub ResetSplitButton(ByVal sender As Object, ByVal e As System.EventArgs)
+            Dim Spin As RenlevoControls.SplitButton = CType(sender, RenlevoControls.SplitButton)
+            ' Sets the button up again through PlotRenderer3 rather than changing chart data here.
+            PlotRenderer3.ConfigureSplitButton(Spin)
+        End Sub
+
+        ''' <summary>
+        ''' Applies the picked line style to the chart element tied to the sender, refreshes that
+        ''' button's preview, then redraws.
+        ''' </summary>
+        Private Sub OnLineSettingChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+            Dim Spin As RenlevoControls.SplitButton = CType(sender, RenlevoControls.SplitButton)
+            ' The first list entry gives line style 1.
+            Dim LineToGet As Integer = Spin.SelectedIndex + 1
+            Dim ControlString As String = DirectCast(Spin, Control).Name
+            Dim Target As RenlevoControls.SplitButton
+
+            ' The sender is matched by control Name. The first branch whose name matches wins, so
+            ' the names must be distinct. An unmatched sender only triggers the redraw.
+            If ControlString = DirectCast(GetSplitButton058(), Control).Name Then
+                Target = GetSplitButton058()
+                PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.PlotData.BackgroundFrame)
+                SetSplitButton059(Target)
+            ElseIf ControlString = DirectCast(GetSplitButton2(), Control).Name Then
+                Target = GetSplitButton2()
+                PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.Axis(0).Line)
+                SetSplitButton22(Target)
+            ElseIf ControlString = DirectCast(GetSplitButton4(), Control).Name Then
+                Target = GetSplitButton4()
+                PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.Axis(1).Line)
+                SetSplitButton4(Target)
+            ElseIf ControlString = DirectCast(GetSplitButton5(), Control).Name Then
+                Target = GetSplitButton5()
+                PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.Axis(2).Line)
+                SetSplitButton5(Target)
+            ElseIf ControlString = DirectCast(GetSplitButton3(), Control).Name Then
+                Target = GetSplitButton3()
+                PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.Axis(3).Line)
+                SetSplitButton3(Target)
+            ElseIf ControlString = DirectCast(GetSplitButton14(), Control).Name Then
+                Target = GetSplitButton14()
+                PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.BarS.ConnectBetweenMeans.Line)
+                SetSplitButton12(Target)
+            ElseIf ControlString = DirectCast(GetSplitButton13(), Control).Name Then
+                Target = GetSplitButton13()
+                PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.Legend.Frame)
+                SetSplitButton14(Target)
+            ElseIf ControlString = DirectCast(GetSplitButton032(), Control).Name Then
+                Target = GetSplitButton032()
+                PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.Axis(0).GridMajor.Line)
+                SetSplitButton033(Target)
+                ' The major grid of axis 1 always follows axis 0. It gets a Clone, not the same
+                ' object, so later edits to one do not reach the other.
+                Chart.Axis(1).GridMajor.Line = CType(Chart.Axis(0).GridMajor.Line.Clone, LineGroupsStructure)
+            ElseIf ControlString = DirectCast(GetSplitButton030(), Control).Name Then
+                Target = GetSplitButton030()
+                PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.Axis(0).GridMinor.Line)
+                SetSplitButton031(Target)
+                Chart.Axis(1).GridMinor.Line = CType(Chart.Axis(0).GridMinor.Line.Clone, LineGroupsStructure)
+            ElseIf ControlString = DirectCast(GetSplitButton004(), Control).Name Then
+                Target = GetSplitButton004()
+                PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.Axis(3).GridMajor.Line)
+                SetSplitButton005(Target)
+                ' Here the copy runs from axis 3 to axis 2, the opposite index order from the axis
+                ' 0 to 1 branches above.
+                Chart.Axis(2).GridMajor.Line = CType(Chart.Axis(3).GridMajor.Line.Clone, LineGroupsStructure)
+            ElseIf ControlString = DirectCast(GetSplitButton002(), Control).Name Then
+                Target = GetSplitButton002()
+                PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.Axis(3).GridMinor.Line)
+                SetSplitButton003(Target)
+                Chart.Axis(2).GridMinor.Line = CType(Chart.Axis(3).GridMinor.Line.Clone, LineGroupsStructure)
+            ElseIf ControlString = DirectCast(GetSplitButton24(), Control).Name Then
+                Target = GetSplitButton24()
+                PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.BarExtendLine.Line)
+                SetSplitButton2(Target)
+            ElseIf ControlString = DirectCast(GetSplitButton046(), Control).Name Then
+                Target = GetSplitButton046()
+                PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.GridLine1(1).Line)
+                SetSplitButton047(Target)
+            ElseIf ControlString = DirectCast(GetSplitButton036(), Control).Name Then
+                Target = GetSplitButton036()
+                PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.GridLine2(1).Line)
+                SetSplitButton037(Target)
+            ElseIf ControlString = DirectCast(GetSplitButton018(), Control).Name Then
+                Target = GetSplitButton018()
+                PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.GridLine1(0).Line)
+                SetSplitButton019(Target)
+            ElseIf ControlString = DirectCast(GetSplitButton012(), Control).Name Then
+                Target = GetSplitButton012()
+                PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.GridLine2(0).Line)
+                SetSplitButton013(Target)
+            ElseIf ControlString = DirectCast(GetSplitButton1(), Control).Name Then
+                Target = GetSplitButton1()
+                ' The line edited is the one selected in the checked list box, shifted by one:
+                ' selection 0 edits Chart.Line(1).
+                PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.Line(GetCheckedListBox098().SelectedIndex + 1).Line)
+                SetSplitButton13(Target)
+            End If
+            ' Runs after every branch, so the chart is redrawn even when no button matched.
+            StartRedraw()
+        End Sub
+
+    End Class
+End Namespace

@@ -1,0 +1,354 @@
+Imports System.ComponentModel
+Imports RenlevoControls
+Imports Reporting
+
+Namespace ZENDEZO
+Partial Public NotInheritable Class BarChartFrm
+    Inherits System.Windows.Forms.Form
+    Private Sub OnGroupLegendItemChecked(ByVal d As Object, ByVal e As System.EventArgs)
+        Dim Lab As Integer
+        Dim tempActive As Boolean
+        ' The list is zero-based and GroupOrder is one-based, so list position 0 reads
+        ' GroupOrder(1). GroupOrder maps the shown order to the GLab index, so the list order can
+        ' differ from the storage order.
+        Lab = Chart.Legend.GroupOrder(GetCheckedListBox094().SelectedIndex + 1)
+
+        tempActive = GetCheckedListBox094().GetItemChecked(GetCheckedListBox094().SelectedIndex)
+        With Chart.Legend.GLab(Lab)
+            ' The check box writes Show as 0 or 1, and the settings panel is enabled only for
+            ' shown groups. The stored fields are then copied into the panel, so it always
+            ' reflects the selected group.
+            If Not tempActive Then
+                .Show = 0
+                GetPanel12().Enabled = False
+            Else
+                .Show = 1
+                GetPanel12().Enabled = True
+            End If
+            If .CustomFont = 0 Then
+                GetCheckBox23().Checked = False
+            Else
+                GetCheckBox23().Checked = True
+            End If
+            If .CustomLabel = 0 Then
+                GetCheckBox1().Checked = False
+            Else
+                GetCheckBox1().Checked = True
+            End If
+            If .CustomLayout = 0 Then
+                GetCheckBox32().Checked = False
+            Else
+                GetCheckBox32().Checked = True
+            End If
+            If .CustomTitle = 0 Then
+                GetCheckBoxNc2().Checked = False
+            Else
+                GetCheckBoxNc2().Checked = True
+            End If
+            If .CustomSize = 0 Then
+                GetCheckBox032().Checked = False
+            Else
+                GetCheckBox032().Checked = True
+            End If
+            If .NewColumn = 0 Then
+                GetCheckBox066().Checked = False
+            Else
+                GetCheckBox066().Checked = True
+            End If
+            If .ShowVertSpace = 0 Then
+                GetCheckBox086().Checked = False
+            Else
+                GetCheckBox086().Checked = True
+            End If
+            GetTextBox10().Text = .TxT.Text
+            GetTextBox108().Text = .Title.Text
+            GetSpinBox33().Value = .SymbolSize
+            GetSpinBox084().Value = .VerticalSpace
+        End With
+    End Sub
+    Private Sub OnLineItemChecked(ByVal d As Object, ByVal e As System.EventArgs)
+        Dim tempActive As Boolean
+        Dim Lab As Integer
+        ' Chart.Line is one-based, so list position 0 edits Chart.Line(1).
+        Lab = GetCheckedListBox098().SelectedIndex
+        tempActive = GetCheckedListBox098().GetItemChecked(Lab)
+        With Chart.Line(Lab + 1)
+            If Not tempActive Then
+                .Active = 0
+                GetPanel15().Enabled = False
+            Else
+                .Active = 1
+                GetPanel15().Enabled = True
+            End If
+            GetTextBox4().Text = .X1
+            GetTextBox2().Text = .X2
+            GetTextBox3().Text = .Y1
+            GetTextBox1().Text = .Y2
+            Dim LineButton As SplitButton = GetSplitButton1()
+            ' The preview is drawn into the button fetched here, and SetSplitButton13 then stores
+            ' that button back.
+            PlotRenderer3.DrawLinePreview(0, LineButton, .Line)
+            SetSplitButton13(LineButton)
+        End With
+        FillVLabelList(Chart.NumLines - 1)
+        DisableFirstOption()
+        StartRedraw()
+    End Sub
+    Private Sub OnTextLineSelected(ByVal d As Object, ByVal e As System.EventArgs)
+        Dim Lab As Integer
+        ' Nothing is selected, so exit now instead of reading Comments(0).
+        If Not GetCheckedListBox102().SelectedIndex > -1 Then
+            Exit Sub
+        End If
+
+        Lab = GetCheckedListBox102().SelectedIndex
+        With Chart.Labs.Comments(Lab + 1)
+            If .Active = 0 Then
+                GetPanel32().Enabled = False
+            Else
+                GetPanel32().Enabled = True
+            End If
+            GetTextBox5().Text = .Text
+            ' Position, rotation and shifts are stored per layout type, and only the values for
+            ' the current LayType are shown.
+            GetTextBox7().Text = .LocationV(.LayType)
+            GetTextBox6().Text = .LocationH(.LayType)
+            GetSpinBox12().Value = .Rotation(.LayType)
+            GetSpinBox22().Value = .ShiftV(.LayType)
+            GetSpinBox3().Value = .ShiftH(.LayType)
+        End With
+        StartRedraw()
+    End Sub
+    Private Sub OnVerticalLabelChecked(ByVal d As Object, ByVal e As System.EventArgs)
+        Dim Lab, Lab2 As Integer
+        Dim tempActive As Boolean
+        Lab = GetCheckedListBox092().SelectedIndex
+        tempActive = GetCheckedListBox092().GetItemChecked(Lab)
+        ' _vLabIndexes maps one-based list positions to VLab indexes. An index outside 1..NumVLab
+        ' leaves the panel and chart untouched.
+        Lab2 = _vLabIndexes(Lab + 1)
+        If Lab2 > Chart.Legend.NumVLab Or Lab2 <= 0 Then
+            Exit Sub
+        End If
+        With Chart.Legend.VLab(Lab2)
+            If Not tempActive Then
+                .Show = 0
+                GetPanelNC7().Enabled = False
+            Else
+                .Show = 1
+                GetPanelNC7().Enabled = True
+            End If
+            If .CustomFont = 0 Then
+                GetCheckBoxNC9().Checked = False
+            Else
+                GetCheckBoxNC9().Checked = True
+            End If
+            If .CustomLayout = 0 Then
+                GetCheckBoxNC8().Checked = False
+            Else
+                GetCheckBoxNC8().Checked = True
+            End If
+            If .CustomTitle = 0 Then
+                GetCheckBoxNC3().Checked = False
+            Else
+                GetCheckBoxNC3().Checked = True
+            End If
+            If .CustomWidth = 0 Then
+                GetCheckBoxNC7().Checked = False
+            Else
+                GetCheckBoxNC7().Checked = True
+            End If
+            If .CustomLength = 0 Then
+                GetCheckBoxNC6().Checked = False
+            Else
+                GetCheckBoxNC6().Checked = True
+            End If
+            If .NewColumn = 0 Then
+                GetCheckBoxNC5().Checked = False
+            Else
+                GetCheckBoxNC5().Checked = True
+            End If
+            If .ShowVertSpace = 0 Then
+                GetCheckBoxNC4().Checked = False
+            Else
+                GetCheckBoxNC4().Checked = True
+            End If
+            GetTextBoxNC2().Text = .TxT.Text
+            GetTextBoxNC1().Text = .Title.Text
+            GetSpinBoxNC3().Value = .Width
+            GetSpinBoxNC2().Value = .Length
+            GetSpinBoxNC1().Value = .VerticalSpace
+        End With
+    End Sub
+    Private Sub OnSymbolLabelChecked(ByVal d As Object, ByVal e As System.EventArgs)
+        Dim tempActive As Boolean
+        Dim Lab, Lab2 As Integer
+        Lab = GetCheckedListControl28().SelectedIndex
+        tempActive = GetCheckedListControl28().GetItemChecked(Lab)
+        ' _indexMapC maps one-based list positions to SLab indexes. An index outside 1..NumSLab
+        ' leaves the panel and chart untouched.
+        Lab2 = _indexMapC(Lab + 1)
+        If Lab2 > Chart.Legend.NumSLab Or Lab2 <= 0 Then
+            Exit Sub
+        End If
+        With Chart.Legend.SLab(Lab2)
+            If Not tempActive Then
+                .Show = 0
+                GetPanelNC10().Enabled = False
+            Else
+                .Show = 1
+                GetPanelNC10().Enabled = True
+            End If
+            If .CustomFont = 0 Then
+                GetCheckBoxControl26().Checked = False
+            Else
+                GetCheckBoxControl26().Checked = True
+            End If
+            If .CustomLayout = 0 Then
+                GetCheckBoxControl24().Checked = False
+            Else
+                GetCheckBoxControl24().Checked = True
+            End If
+            If .CustomTitle = 0 Then
+                GetCheckBoxControl6().Checked = False
+            Else
+                GetCheckBoxControl6().Checked = True
+            End If
+            If .CustomSize = 0 Then
+                GetCheckBoxControl18().Checked = False
+            Else
+                GetCheckBoxControl18().Checked = True
+            End If
+            GetTextBoxControl20().Text = .TxT.Text
+            GetTextBoxControl4().Text = .Title.Text
+            ' A size of zero or less is replaced by 100 and written back into the chart, so
+            ' selecting such a label changes the stored data.
+            If .SymbolSize > 0 Then
+                GetSpinBoxControl14().Value = .SymbolSize
+            Else
+                .SymbolSize = 100
+                GetSpinBoxControl14().Value = .SymbolSize
+            End If
+            If .NewColumn = 0 Then
+                GetCheckBoxControl10().Checked = False
+            Else
+                GetCheckBoxControl10().Checked = True
+            End If
+            If .ShowVertSpace = 0 Then
+                GetCheckBoxControl8().Checked = False
+            Else
+                GetCheckBoxControl8().Checked = True
+            End If
+            GetSpinBoxNC4().Value = .VerticalSpace
+            If Not _flagA Then
+                ApplyLegendSelection()
+            End If
+        End With
+        StartRedraw()
+    End Sub
+    Private Sub OnSymbolRefSelected(ByVal d As Object, ByVal e As System.EventArgs)
+        Dim Lab As Integer
+        ' Ref and Group are one-based and share this index.
+        Lab = GetCheckedListBox100().SelectedIndex + 1
+        With Chart.ExtraSymbols.Ref(Lab)
+            If .Active = 0 Then
+                GetPanel4().Enabled = False
+            Else
+                GetPanel4().Enabled = True
+            End If
+            GetTextBox9().Text = .LocationX
+            GetTextBox8().Text = .LocationY
+            ' The symbol is drawn into the button's existing Image.
+            PlotFormFactory.DrawSymbolImage(3, Chart.ExtraSymbols.Group(Lab), GetSplitButton22().Image)
+        End With
+    End Sub
+
+    Private Sub BuildChartInBackground(ByVal d As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+        ' Renders from clones of both arguments, not from the arguments themselves.
+        Dim DTA As BarChartRenderer.BarChartStructure = CType(e.Argument(0), BarChartRenderer.BarChartStructure).Clone()
+        Dim DTA2 As LegendDrawing.BoxPlotInStructure = CType(e.Argument(1), LegendDrawing.BoxPlotInStructure).Clone()
+        Dim Worker As BackgroundWorker = GetRenderWorker()
+        ' The worker is passed to Render and then stored back with SetRenderWorker.
+        BarChartRenderer.Render(DTA2, DTA, Worker)
+        SetRenderWorker(Worker)
+    End Sub
+
+    Private Sub OnChartBuildCompleted(ByVal d As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+        ' A cancelled render loads no image and is not counted in _controlCount.
+        If Not e.Cancelled Then
+            If _isLoaded Then
+                ' No image is loaded while the form is minimized or not yet loaded. The render
+                ' still counts in _controlCount.
+                If Not Me.WindowState = FormWindowState.Minimized Then
+                    Dim LogoBox As PictureBox = GetLogoPictureBox()
+                    ChartHelpers.LoadImageFile(BoxPlot.SPL.MetaFileName, LogoBox) 'this is at end after gif created
+                    SetLogoPictureBox(CType(LogoBox, PictureBoxNC))
+                End If
+            End If
+            _controlCount += 1
+        End If
+        ' _valueD is reset whether or not the render was cancelled.
+        _valueD = 0
+        ' When _valueE is 1, another render starts as soon as this one ends.
+        If _valueE = 1 Then
+            StartRedraw()
+        End If
+
+        If _isLoading2 Then
+            If PathHelper.IsEmptyName(BoxPlot.SPL.MetaFileName) <> 0 Then
+                PathHelper.DeleteFile(BoxPlot.SPL.MetaFileName)
+            End If
+        End If
+    End Sub
+
+
+    ''' <summary>
+    ''' Captions have two sets, one for NumFactors = 1 and one for every other value.
+    ''' </summary>
+    Private Sub ApplyLocalizedCaptions()
+        ' Get the label list for the current setting of NumFactors.
+        If Chart.NumFactors = 1 Then
+            GetTabPage2().Text = StringTable.ReadString(26756)
+            GetHeadingUnderline32().LabelText = StringTable.ReadString(31207)
+            GetHeadingUnderline05().LabelText = StringTable.ReadString(30546)
+            GetCheckBox036().Text = StringTable.ReadString(31164)
+        Else
+            GetTabPage2().Text = StringTable.ReadString(89439)
+            GetHeadingUnderline32().LabelText = StringTable.ReadString(79352)
+            GetHeadingUnderline05().LabelText = StringTable.ReadString(79383)
+            GetCheckBox036().Text = StringTable.ReadString(85256)
+        End If
+        GetLabel026().Text = StringTable.ReadString(30511)
+        GetLabel030().Text = StringTable.ReadString(30708)
+        GetLabel03().Text = StringTable.ReadString(30206)
+        GetCheckBox032().Text = StringTable.ReadString(29476)
+
+        Dim Combo As ComboBoxNC = GetComboBox028()
+        ' Each combo is fetched, filled and selected from the current chart setting, then stored
+        ' back through its setter.
+        SetComboSelection(Combo, StringTable.ReadString(60753), Chart.Legend.GLabSymDisplayType)
+        SetComboBox029(Combo)
+
+        ' Only Bar and Dot are handled. Any other BarOrDot value leaves both color-source combos
+        ' unchanged.
+        Select Case Chart.BarS.BarOrDot
+            Case Enums._BarOrDot.Bar
+                Combo = GetComboBox07()
+                SetComboSelection(Combo, StringTable.ReadString(89458), Chart.Legend.GLabColorSource)
+                SetComboBox07(Combo)
+                Combo = GetComboBox21()
+                SetComboSelection(Combo, StringTable.ReadString(89485), Chart.Legend.SLabColorSource)
+                SetComboBox21(Combo)
+            Case Enums._BarOrDot.Dot
+                Combo = GetComboBox07()
+                SetComboSelection(Combo, StringTable.ReadString(89536), Chart.Legend.GLabColorSource)
+                SetComboBox07(Combo)
+                Combo = GetComboBox21()
+                SetComboSelection(Combo, StringTable.ReadString(60539), Chart.Legend.SLabColorSource)
+                SetComboBox21(Combo)
+
+        End Select
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,60 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class BoxPlotFrm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents checkMajorTicksTop As RenlevoControls.CheckBoxNC
+    Friend WithEvents panelNC35 As RenlevoControls.PanelNC
+    Friend WithEvents btnLayoutGrpTickLabelUpper As RenlevoControls.ButtonNC
+    Friend WithEvents btnTopRefLabFont As RenlevoControls.ButtonNC
+    Friend WithEvents checkMajorTicksBottom As RenlevoControls.CheckBoxNC
+    Friend WithEvents panelNC27 As RenlevoControls.PanelNC
+    Friend WithEvents btnLayoutGrpTickLabelLower As RenlevoControls.ButtonNC
+    Friend WithEvents btnBottomRefLabFont As RenlevoControls.ButtonNC
+    Friend WithEvents checkTickLabelsTop As RenlevoControls.CheckBoxNC
+    Friend WithEvents panelNC43 As RenlevoControls.PanelNC
+    Friend WithEvents btnLeftMinorTick As RenlevoControls.ButtonNC
+    Friend WithEvents btnRightMinorTick As RenlevoControls.ButtonNC
+    Friend WithEvents btnNumberMinorTicksY As RenlevoControls.ButtonNC
+    Friend WithEvents headingUnderline20 As RenlevoControls.HeadingUnderline
+    Friend WithEvents checkMinorTicksRight As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkMinorTicksLeft As RenlevoControls.CheckBoxNC
+    Friend WithEvents panelNC40 As RenlevoControls.PanelNC
+    Friend WithEvents btnLeftMajorTick As RenlevoControls.ButtonNC
+    Friend WithEvents btnRightMajorTick As RenlevoControls.ButtonNC
+    Friend WithEvents btnNumberMajorTicksY As RenlevoControls.ButtonNC
+    Friend WithEvents panelNC19 As RenlevoControls.PanelNC
+    Friend WithEvents btnLeftRefLabFormat As RenlevoControls.ButtonNC
+    Friend WithEvents btnLayoutNumTickLabelLower As RenlevoControls.ButtonNC
+    Friend WithEvents btnLeftRefLabFont As RenlevoControls.ButtonNC
+    Friend WithEvents checkMajorTicksRight As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkTickLabelsLeft As RenlevoControls.CheckBoxNC
+    Friend WithEvents panelNC34 As RenlevoControls.PanelNC
+    Friend WithEvents btnRightRefLabFormat As RenlevoControls.ButtonNC
+    Friend WithEvents btnLayoutNumTickLabelUpper As RenlevoControls.ButtonNC
+    Friend WithEvents btnRightRefLabFont As RenlevoControls.ButtonNC
+    Friend WithEvents headingUnderline17 As RenlevoControls.HeadingUnderline
+    Friend WithEvents checkMajorTicksLeft As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkTickLabelsRight As RenlevoControls.CheckBoxNC
+    Friend WithEvents btnPaintLast As RenlevoControls.ButtonNC
+    Friend WithEvents btnPaintFirst As RenlevoControls.ButtonNC
+    Friend WithEvents btnPaintDown As RenlevoControls.ButtonNC
+    Friend WithEvents btnPaintUp As RenlevoControls.ButtonNC
+    Friend WithEvents btnLegendEntryOrderDown As RenlevoControls.ButtonNC
+    Friend WithEvents btnLegendEntryOrderUp As RenlevoControls.ButtonNC
+    Friend WithEvents panelNC120 As RenlevoControls.PanelNC
+    Friend WithEvents btnLegendOrderDown As RenlevoControls.ButtonNC
+    Friend WithEvents btnLegendOrderUp As RenlevoControls.ButtonNC
+    Friend WithEvents panelNC92 As RenlevoControls.PanelNC
+    Friend WithEvents spinGLabVSpace As RenlevoControls.SpinBoxNC
+    Friend WithEvents btnGLabelShiftI As RenlevoControls.ButtonNC
+    Friend WithEvents btnGLabelFontI As RenlevoControls.ButtonNC
+    Friend WithEvents textBoxGLabelText As RenlevoControls.TextBoxNC
+    Friend WithEvents panelNC103 As RenlevoControls.PanelNC
+    Friend WithEvents btnLegendTitleLayoutGroup As RenlevoControls.ButtonNC
+    Friend WithEvents btnLegendTitleFontGroup As RenlevoControls.ButtonNC
+    Friend WithEvents textBoxLegendTitleGroup As RenlevoControls.TextBoxNC
+    Friend WithEvents checkLegendTitleGroup As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkLegendVSpaceGroup As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkLegendNewColGroup As RenlevoControls.CheckBoxNC
+End Class
+End Namespace

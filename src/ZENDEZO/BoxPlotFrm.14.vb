@@ -1,0 +1,221 @@
+Imports RenlevoControls
+Imports Reporting
+
+Namespace ZENDEZO
+Partial Public NotInheritable Class BoxPlotFrm
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Opens the line style editor for whichever split button was clicked. LastActionCode is
+    ''' recorded first, and the plot is refreshed afterwards.
+    ''' </summary>
+    Private Sub OnLineStyleButtonClick(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        Dim Txt As String
+        Dim Res0 As Integer
+        ' Cases match on control Name, so each branch depends on the designer names staying
+        ' unique.
+        Select Case CType(sender, SplitButton).Name
+
+            Case AxisLineSB0.Name
+                LastActionCode = 301
+                AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55254), AxisLineSB0, _boxPlot.Axis(0).Line, _boxPlot.Axis(0).LineAddEnds, CurrentFormType)
+            Case AxisLineSB1.Name
+                LastActionCode = 302
+                AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55297), AxisLineSB1, _boxPlot.Axis(1).Line, _boxPlot.Axis(1).LineAddEnds, CurrentFormType)
+            Case AxisLineSB2.Name
+                LastActionCode = 303
+                AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55342), AxisLineSB2, _boxPlot.Axis(2).Line, _boxPlot.Axis(2).LineAddEnds, CurrentFormType)
+            Case AxisLineSB3.Name
+                LastActionCode = 304
+                AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55383), AxisLineSB3, _boxPlot.Axis(3).Line, _boxPlot.Axis(3).LineAddEnds, CurrentFormType)
+
+            Case ConnectBetweenBoxSB0.Name
+                LastActionCode = 570
+                ' Grp is set to 0 before the dialog opens, so the editor always receives this line
+                ' with Grp 0.
+                _boxPlot.Box.Side(0).ConnectBetween.Line.Grp = 0
+                Txt = StringTable.ReadString(114575)
+                AxisHelper.ShowLineStyleDialog(Txt, ConnectBetweenBoxSB0, _boxPlot.Box.Side(0).ConnectBetween.Line, _boxPlot.Box.Side(0).ConnectBetween.LineAddEnds, CurrentFormType)
+            Case ConnectBetweenBoxSB1.Name
+                LastActionCode = 571
+                _boxPlot.Box.ConnectBetween50.Line.Grp = 0
+                Txt = StringTable.ReadString(114664)
+                AxisHelper.ShowLineStyleDialog(Txt, ConnectBetweenBoxSB1, _boxPlot.Box.ConnectBetween50.Line, _boxPlot.Box.ConnectBetween50.LineAddEnds, CurrentFormType)
+            Case ConnectBetweenBoxSB50.Name
+                LastActionCode = 572
+                _boxPlot.Box.Side(1).ConnectBetween.Line.Grp = 0
+                Txt = StringTable.ReadString(114745)
+                AxisHelper.ShowLineStyleDialog(Txt, ConnectBetweenBoxSB50, _boxPlot.Box.Side(1).ConnectBetween.Line, _boxPlot.Box.Side(1).ConnectBetween.LineAddEnds, CurrentFormType)
+            Case ConnectBetweenBoxMeanSB.Name
+                LastActionCode = 573
+                _boxPlot.Box.ConnectBetweenMeans.Line.Grp = 0
+                Txt = StringTable.ReadString(88694)
+                AxisHelper.ShowLineStyleDialog(Txt, ConnectBetweenBoxMeanSB, _boxPlot.Box.ConnectBetweenMeans.Line, _boxPlot.Box.ConnectBetweenMeans.LineAddEnds, CurrentFormType)
+
+            Case GridCB1.Name
+                LastActionCode = 305
+                AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88771), GridCB1, _boxPlot.Axis(0).GridMajor.Line, _boxPlot.Axis(0).GridMajor.LineAddEnds, CurrentFormType)
+                ' Axis 1 takes a Clone() of axis 0's major grid line only after the dialog closes,
+                ' so it gets the style just chosen. Moving this above the dialog would copy the
+                ' old style.
+                _boxPlot.Axis(1).GridMajor.Line = CType(_boxPlot.Axis(0).GridMajor.Line.Clone(), LegendStructures.LineGroupsStructure)
+            Case GridCB2.Name
+                LastActionCode = 306
+                AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88852), GridCB2, _boxPlot.Axis(0).GridMinor.Line, _boxPlot.Axis(0).GridMinor.LineAddEnds, CurrentFormType)
+                ' Axis 1 follows axis 0 for the minor grid line, copied after the dialog.
+                _boxPlot.Axis(1).GridMinor.Line = CType(_boxPlot.Axis(0).GridMinor.Line.Clone(), LegendStructures.LineGroupsStructure)
+            Case GridCB3.Name
+                LastActionCode = 307
+                AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88933), GridCB3, _boxPlot.Axis(3).GridMajor.Line, _boxPlot.Axis(3).GridMajor.LineAddEnds, CurrentFormType)
+                ' Axis 2 mirrors axis 3's major grid line the same way. The copy must follow the
+                ' dialog.
+                _boxPlot.Axis(2).GridMajor.Line = CType(_boxPlot.Axis(3).GridMajor.Line.Clone(), LegendStructures.LineGroupsStructure)
+            Case GridCB4.Name
+                LastActionCode = 308
+                AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88990), GridCB4, _boxPlot.Axis(3).GridMinor.Line, _boxPlot.Axis(3).GridMinor.LineAddEnds, CurrentFormType)
+                ' Axis 2 follows axis 3 for the minor grid line, copied after the dialog.
+                _boxPlot.Axis(2).GridMinor.Line = CType(_boxPlot.Axis(3).GridMinor.Line.Clone(), LegendStructures.LineGroupsStructure)
+
+            Case GridLine1SB0.Name
+                LastActionCode = 309
+                AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89132), GridLine1SB0, _boxPlot.GridLine1(1).Line, _boxPlot.GridLine1(1).LineAddEnds, CurrentFormType)
+            Case GridLine1SB1.Name
+                LastActionCode = 310
+                AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89211), GridLine1SB1, _boxPlot.GridLine2(1).Line, _boxPlot.GridLine2(1).LineAddEnds, CurrentFormType)
+
+            Case GridLine0SB3.Name
+                LastActionCode = 311
+                AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89132), GridLine0SB3, _boxPlot.GridLine1(0).Line, _boxPlot.GridLine1(0).LineAddEnds, CurrentFormType)
+            Case GridLine0SB2.Name
+                LastActionCode = 312
+                AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89290), GridLine0SB2, _boxPlot.GridLine2(0).Line, _boxPlot.GridLine2(0).LineAddEnds, CurrentFormType)
+            Case PgBgndSB.Name
+                LastActionCode = 329
+                AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55907), PgBgndSB, _boxPlot.PlotData.BackgroundFrame, _boxPlot.PlotData.BackgroundFrameAddEnds, CurrentFormType)
+            Case LegendBdrSB.Name
+                LastActionCode = 319
+                AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55964), LegendBdrSB, _boxPlot.Legend.Frame, _boxPlot.Legend.FrameAddEnds, CurrentFormType)
+            Case LineSB.Name
+                ' The combo is zero-based and Line is indexed from one. For example, the third
+                ' entry (index 2) edits Line(3) and puts "3" in the dialog title. With nothing
+                ' selected, SelectedIndex is -1 and Res0 becomes 0.
+                Res0 = VariableLinesCmb.SelectedIndex + 1
+                LastActionCode = 320
+                AxisHelper.ShowLineStyleDialog(StringTable.ReadString(56013) + Res0.ToString + StringTable.ReadString(55239), LineSB, _boxPlot.Line(Res0).Line, _boxPlot.Line(Res0).LineAddEnds, CurrentFormType)
+        End Select
+        ' The refresh runs after every click, even when no case matched.
+        RunBackgroundUpdate()
+    End Sub
+
+    Private Sub OnSymbolResetClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim Res As Integer = 0
+        Dim Btn As SplitButton = CType(sender, SplitButton)
+        ' Res is always 0 here.
+        PlotRenderer3.ConfigureSplitButtonVariant(Res, Btn)
+    End Sub
+
+    ''' <summary>
+    ''' Applies the fill picked from a split button's list to the matching fill, then refreshes the
+    ''' plot.
+    ''' </summary>
+    Private Sub OnFillButtonClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim Btn As SplitButton = CType(sender, SplitButton)
+        ' The list is zero-based and the fill choice is one-based. The first entry (index 0) is
+        ' passed as 1.
+        Dim Res As Integer = Btn.SelectedIndex + 1
+        Select Case Btn.Name
+            Case PgBgndFillSB.Name
+                PlotRenderer3.UpdateSplitButtonImage(1, Res, PgBgndFillSB, _boxPlot.PlotData.BackgroundFill)
+            Case SymbolInteriorSB0.Name
+                PlotRenderer3.UpdateSplitButtonImage(1, Res, SymbolInteriorSB0, _boxPlot.PlotData.InteriorFill)
+            Case LegendBkgdSB.Name
+                PlotRenderer3.UpdateSplitButtonImage(1, Res, LegendBkgdSB, _boxPlot.Legend.Fill)
+        End Select
+        RunBackgroundUpdate()
+    End Sub
+
+    ''' <summary>
+    ''' Opens the full fill editor for the page background, symbol interior or legend background.
+    ''' </summary>
+    Private Sub OnFillPickerClick(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        Select Case CType(sender, SplitButton).Name
+            Case PgBgndFillSB.Name
+                LastActionCode = 44
+                PlotRenderer3.EditFill(PgBgndFillSB, _boxPlot.PlotData.BackgroundFill, CurrentFormType)
+            Case SymbolInteriorSB0.Name
+                LastActionCode = 45
+                PlotRenderer3.EditFill(SymbolInteriorSB0, _boxPlot.PlotData.InteriorFill, CurrentFormType)
+            Case LegendBkgdSB.Name
+                LastActionCode = 43
+                PlotRenderer3.EditFill(LegendBkgdSB, _boxPlot.Legend.Fill, CurrentFormType)
+        End Select
+
+        RunBackgroundUpdate()
+    End Sub
+
+    Private Sub OnPickerResetClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim Btn As SplitButton = CType(sender, SplitButton)
+        PlotRenderer3.PopulateSplitButtonImages(Btn)
+    End Sub
+
+    ''' <summary>
+    ''' Loads the symbol picked from the list into the extra symbol group chosen in SymbolComboCmb.
+    ''' </summary>
+    Private Sub OnSymbolImageChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim Res As Integer
+        Dim Group As Integer
+        Res = CType(sender, SplitButton).SelectedIndex + 1
+        Select Case CType(sender, SplitButton).Name
+            Case LineTypeSB0.Name
+                ' The groups are one-based. Combo index 0 selects Group(1).
+                Group = SymbolComboCmb.SelectedIndex + 1
+                AxisHelper.LoadSymbolStructureByIndex(Res, _boxPlot.ExtraSymbols.Group(Group))
+                ' The button image is redrawn from the group just loaded so that it shows the new
+                ' symbol.
+                PlotFormFactory.DrawSymbolImage(3, _boxPlot.ExtraSymbols.Group(Group), LineTypeSB0.Image)
+        End Select
+        RunBackgroundUpdate()
+    End Sub
+
+    ''' <summary>
+    ''' Opens the symbol editor for the extra symbol group chosen in SymbolComboCmb and records
+    ''' which group was edited.
+    ''' </summary>
+    Private Sub OnSymbolNameChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        Dim Res As Integer
+        Dim Group As Integer
+        Dim Txt As String
+        Select Case CType(sender, SplitButton).Name
+
+            Case LineTypeSB0.Name
+                Res = SymbolComboCmb.SelectedIndex + 1
+                LastActionCode = 46
+                ' SelectedSymbolIndex is set before the editor opens, using the same one-based
+                ' group number.
+                SelectedSymbolIndex = Res
+                PlotRenderer3.EditSymbol(_boxPlot.ExtraSymbols.Group(Res), StringTable.ReadString(56079) + Res.ToString, CurrentFormType)
+                ' The button image is redrawn after editing so that it matches the changed group.
+                PlotFormFactory.DrawSymbolImage(3, _boxPlot.ExtraSymbols.Group(Res), LineTypeSB0.Image)
+            Case Else
+                Call SeriesModule.SplitTrailingInteger(CType(sender, SplitButton).Name, Txt, Group)
+                If Group = 0 Then
+                    Txt = StringTable.ReadString(89365)
+                Else
+                    Txt = StringTable.ReadString(89408) + Group.ToString
+                End If
+                LastActionCode = 47
+                SelectedSymbolIndex = Group
+        End Select
+        RunBackgroundUpdate()
+    End Sub
+
+    Private Sub OnSymbolSelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim Btn As SplitButton = CType(sender, SplitButton)
+        PlotRenderer3.LoadExtendedButtons(Btn)
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,511 @@
+Option Strict Off
+Option Explicit On
+
+Imports Reporting
+
+Namespace ZENDEZO
+	Partial Public NotInheritable Class BoxPlotFrm
+		Inherits System.Windows.Forms.Form
+
+		Private Sub OnMenuItemNumberClicked(ByVal sender As System.Object, ByVal e As System.EventArgs)
+			Dim cMenu As System.Windows.Forms.ContextMenuStrip
+			Dim cUpDown As System.Windows.Forms.NumericUpDown
+			' Only valid when the sender is a ToolStripMenuItem whose owner is a ContextMenuStrip
+			' opened over a NumericUpDown; any other combination fails the casts.
+			cMenu = CType(CType(sender, System.Windows.Forms.ToolStripMenuItem).Owner, System.Windows.Forms.ContextMenuStrip)
+			cUpDown = CType(cMenu.SourceControl, System.Windows.Forms.NumericUpDown)
+			' The item text must parse as an integer. NumericUpDown.Value also raises
+			' ArgumentOutOfRangeException when the number lies outside the control's Minimum and
+			' Maximum.
+			cUpDown.Value = CInt(CType(sender, System.Windows.Forms.ToolStripMenuItem).Text)
+		End Sub
+		Private Sub OnMenuItemNumberSelected(ByVal sender As System.Object, ByVal e As System.EventArgs)
+			Dim cMenu As System.Windows.Forms.ContextMenuStrip
+			Dim cUpDown As System.Windows.Forms.NumericUpDown
+			cMenu = CType(CType(sender, System.Windows.Forms.ToolStripMenuItem).Owner, System.Windows.Forms.ContextMenuStrip)
+			cUpDown = CType(cMenu.SourceControl, System.Windows.Forms.NumericUpDown)
+			' Same preconditions as OnMenuItemNumberClicked: a numeric item text within the target
+			' control's range.
+			cUpDown.Value = CInt(CType(sender, System.Windows.Forms.ToolStripMenuItem).Text)
+		End Sub
+        
+        Private Sub OnLegendGroupItemCheckChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+            Dim TempGroup As Integer
+            Dim D As Boolean
+            
+            ' GroupOrder turns a display position into a GLab index. Its slots start at 1, so list
+            ' row 0 reads GroupOrder(1).
+            TempGroup = _boxPlot.Legend.GroupOrder(Me.GetCheckedListBox09.SelectedIndex + 1)
+            D = Me.GetCheckedListBox09.GetItemChecked(Me.GetCheckedListBox09.SelectedIndex)
+            ' Only Show is written to the model. Every other field is copied from the model into
+            ' the controls, and any non-zero flag counts as ticked.
+            With _boxPlot.Legend.GLab(TempGroup)
+                If D = False Then
+                    .Show = 0
+                    Me.GetPanelSlot43.Enabled = False
+                Else
+                    .Show = 1
+                    Me.GetPanelSlot43.Enabled = True
+                End If
+                If .CustomFont = 0 Then
+                    Me.GetCheckBox07.Checked = False
+                Else
+                    Me.GetCheckBox07.Checked = True
+                End If
+                If .CustomLabel = 0 Then
+                    Me.GetCheckBox05.Checked = False
+                Else
+                    Me.GetCheckBox05.Checked = True
+                End If
+                If .CustomLayout = 0 Then
+                    Me.GetCheckBox062.Checked = False
+                Else
+                    Me.GetCheckBox062.Checked = True
+                End If
+                If .CustomTitle = 0 Then
+                    Me.GetCheckBoxSlot52.Checked = False
+                Else
+                    Me.GetCheckBoxSlot52.Checked = True
+                End If
+                If .CustomSize = 0 Then
+                    Me.GetCheckBox04.Checked = False
+                Else
+                    Me.GetCheckBox04.Checked = True
+                End If
+                If .NewColumn = 0 Then
+                    Me.GetCheckBoxSlot54.Checked = False
+                Else
+                    Me.GetCheckBoxSlot54.Checked = True
+                End If
+                If .ShowVertSpace = 0 Then
+                    Me.GetCheckBoxSlot53.Checked = False
+                Else
+                    Me.GetCheckBoxSlot53.Checked = True
+                End If
+                Me.GetTextBoxSlot47.Text = .TxT.Text
+                Me.GetTextBoxSlot51.Text = .title.Text
+                Me.GetSpinBox022.Value = CDec(.SymbolSize)
+                Me.GetSpinBoxSlot44.Value = CDec(.VerticalSpace)
+            End With
+            
+        End Sub
+        
+        Private Sub OnLineItemCheckChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+            Dim TempLine As Integer
+            Dim D As Boolean
+            Dim I, TempNumLines As Integer
+            
+            ' List row 0 is Line(1); the rest of the method depends on that offset.
+            TempLine = Me.GetCheckedList2.SelectedIndex
+            D = Me.GetCheckedList2.GetItemChecked(TempLine)
+            With _boxPlot.Line(TempLine + 1)
+                ' Active is stored as 0 or 1 from the tick, and PanelSix follows it so the
+                ' coordinates of an inactive line are not editable.
+                If D = False Then
+                    .Active = 0
+                    Me.PanelSix.Enabled = False
+                Else
+                    .Active = 1
+                    Me.PanelSix.Enabled = True
+                End If
+                Me.TextBoxFour.Text = .X1
+                Me.TextBoxTwo.Text = .X2
+                Me.TextBoxThree.Text = .Y1
+                Me.TextBoxOne.Text = .Y2
+                
+                I = 0
+                ' The model is updated first so that the preview, the legend labels and the
+                ' background update all see the new Active value.
+                PlotRenderer3.DrawLinePreview(I, Me.SplitButton, .Line)
+                ' LoadLegendLabels receives one less than NumLines. Example: NumLines 4 passes 3.
+                TempNumLines = _boxPlot.NumLines - 1
+				
+				LoadLegendLabels(TempNumLines)
+                
+                DisableSecondaryControl()
+                RunBackgroundUpdate()
+            End With
+			
+        End Sub
+        
+        Private Sub OnCommentSelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+            
+            ' SelectedIndex is -1 when no row is selected, and Comments starts at 1. The guard
+            ' keeps the lookup at 1 or above.
+            If Me.GetCheckedList4.SelectedIndex > -1 Then
+                
+                With _boxPlot.Labs.Comments(Me.GetCheckedList4.SelectedIndex + 1)
+                    
+                    ' Active is only read here: the panel follows the stored state, and the list's
+                    ' check state is not written back in this handler.
+                    If .Active = 0 Then
+                        Me.GetPanelSlot9.Enabled = False
+                    Else
+                        Me.GetPanelSlot9.Enabled = True
+                    End If
+                    Me.GetTextBoxSlot11.Text = .text
+                    ' Location, rotation and shifts are kept per layout type. Only the values for
+                    ' the comment's current LayType are shown and edited.
+                    Me.GetTextBoxSlot13.Text = .LocationV(.LayType)
+                    Me.GetTextBoxSlot12.Text = .LocationH(.LayType)
+                    Me.GetSpinBoxSlot14.Value = CDec(.Rotation(.LayType))
+                    Me.GetSpinBoxSlot162.Value = CDec(.ShiftV(.LayType))
+                    Me.GetSpinBoxSlot17.Value = CDec(.ShiftH(.LayType))
+                    
+                    RunBackgroundUpdate()
+                    
+                End With
+                
+            End If
+            
+        End Sub
+        
+        Private Sub OnLegendItemSelected(ByVal sender As System.Object, ByVal e As System.EventArgs)
+            Dim TempGroup As Integer
+            Dim D As Boolean
+            Dim TxT() As String
+            
+            Select Case CurrentDataInputType
+                Case Enums._ProcDataInputType.Summary, Enums._ProcDataInputType.MeansPlot, Enums._ProcDataInputType.DiffsPlot, Enums._ProcDataInputType.DiffsPlot1
+					
+                    Dim Tmp As String
+                    Tmp = ""
+                    ' The outer Case lists only these four types, so Tmp is always set. DiffsPlot
+                    ' and DiffsPlot1 share the same text.
+                    Select Case CurrentDataInputType
+                        Case Enums._ProcDataInputType.Summary
+                            Tmp = "Group Variable"
+                        Case Enums._ProcDataInputType.MeansPlot
+                            Tmp = "Means Variable"
+                        Case Enums._ProcDataInputType.DiffsPlot
+                            Tmp = "Differences"
+                        Case Enums._ProcDataInputType.DiffsPlot1
+                            Tmp = "Differences"
+                    End Select
+                    
+                    ' With one factor there are four default label texts. With two, slots 0 to 2
+                    ' cover the first factor, 3 to 5 repeat that pattern for the second, and 6 and
+                    ' 7 are both the cell variable.
+                    If _boxPlot.NumFactors = 1 Then
+                        ReDim TxT(3)
+                        TxT(0) = "Row Label"
+                        TxT(1) = Tmp
+                        TxT(2) = "Column Label"
+                        TxT(3) = "Cell Variable"
+                    Else
+                        ReDim TxT(7)
+                        TxT(0) = "Row Label"
+                        TxT(1) = Tmp
+                        TxT(2) = "Column Label"
+                        TxT(3) = "Row Label"
+                        TxT(4) = Tmp
+                        TxT(5) = "Column Label"
+                        TxT(6) = "Cell Variable"
+                        TxT(7) = "Cell Variable"
+                    End If
+				
+				Case Else
+                    If _boxPlot.NumFactors = 1 Then
+                        ReDim TxT(3)
+                        TxT(0) = "Grouping Variable"
+                        TxT(1) = "Group Levels"
+                        TxT(2) = "Value"
+                        TxT(3) = "Cell Variable"
+                    Else
+                        ReDim TxT(7)
+                        TxT(0) = "Grouping Variable A"
+                        TxT(1) = "Group Levels A"
+                        TxT(2) = "Group Levels A"
+                        TxT(3) = "Grouping Variable B"
+                        TxT(4) = "Group Levels B"
+                        TxT(5) = "Group Levels B"
+                        TxT(6) = "Cell Variable"
+                        TxT(7) = "Cell Variable"
+                    End If
+                    
+            End Select
+            
+            ' Map slots start at 1, so list row 0 reads _itemIndexMap(1). An entry of 0 or less
+            ' means the row has no TLab, and the whole load below is skipped.
+            TempGroup = _itemIndexMap(Me.GetCheckedListBox50.SelectedIndex + 1)
+            
+            D = Me.GetCheckedListBox50.GetItemChecked(Me.GetCheckedListBox50.SelectedIndex)
+            
+            If TempGroup > 0 Then
+                
+                ' TLab indexes start at 1 and TxT at 0, hence the "- 1". With one factor TxT holds
+                ' 4 entries, so TempGroup must be 1 to 4; otherwise it must be 1 to 8. Example:
+                ' TempGroup 3 reads TxT(2), "Column Label" or "Value".
+                ChartHelpers.FillComboFromDelimited(Me.GetComboBoxNC78, TxT(TempGroup - 1))
+                
+                With _boxPlot.Legend.TLab(TempGroup)
+                    ' The check state is written back to the model as Show 0 or 1 before the saved
+                    ' options are loaded. Both panels follow it, so an unticked label cannot be
+                    ' edited.
+                    If D = False Then
+                        .Show = 0
+                        Me.GetPanelNC522.Enabled = False
+                        Me.GetPanelNC322.Enabled = False
+                    Else
+                        .Show = 1
+                        Me.GetPanelNC522.Enabled = True
+                        Me.GetPanelNC322.Enabled = True
+                    End If
+                    
+                    ' Any non-zero value counts as ticked. The boxes only mirror the model here;
+                    ' this handler writes nothing back except Show.
+                    If .ShowByGroups = 0 Then
+                        Me.GetCheckBoxNC48.Checked = False
+                    Else
+                        Me.GetCheckBoxNC48.Checked = True
+                    End If
+                    
+                    If .CustomFont = 0 Then
+                        Me.GetCheckBoxNC88.Checked = False
+                    Else
+                        Me.GetCheckBoxNC88.Checked = True
+                    End If
+                    If .CustomLayout = 0 Then
+                        Me.GetCheckBoxNC86.Checked = False
+                    Else
+                        Me.GetCheckBoxNC86.Checked = True
+                    End If
+                    If .CustomWidth = 0 Then
+                        Me.GetCheckBoxNC84.Checked = False
+                    Else
+                        Me.GetCheckBoxNC84.Checked = True
+                    End If
+                    If .CustomLength = 0 Then
+                        Me.GetCheckBoxNC82.Checked = False
+                    Else
+                        Me.GetCheckBoxNC82.Checked = True
+                    End If
+                    If .CustomTitle = 0 Then
+                        Me.HLabCustomTitle.Checked = False
+                    Else
+                        Me.HLabCustomTitle.Checked = True
+                    End If
+                    ' ShowSymbols and LabelOrder are used directly as list positions. They must
+                    ' lie within the combo's item count.
+                    Me.GetComboBoxNC36.SelectedIndex = .ShowSymbols
+                    Me.GetComboBoxNC44.SelectedIndex = .LabelOrder
+                    Me.GetTextBoxNC40.Text = .CombiningText
+                    
+                    Me.GetComboBoxNC78.Text = .TxT.Text
+                    
+                    If .NewColumn = 0 Then
+                        Me.GetCheckBoxNC68.Checked = False
+                    Else
+                        Me.GetCheckBoxNC68.Checked = True
+                    End If
+                    If .ShowVertSpace = 0 Then
+                        Me.GetCheckBoxNC66.Checked = False
+                    Else
+                        Me.GetCheckBoxNC66.Checked = True
+                    End If
+                    
+                    Me.GetTextBoxNC60.Text = .title.Text
+                    
+                    Me.GetComboBoxNC78.Text = .TxT.Text
+                    
+                    Me.GetSpinBoxNC72.Value = CDec(.Width)
+                    Me.GetSpinBoxNC70.Value = CDec(.Length)
+                    Me.GetSpinBoxNC64.Value = CDec(.VerticalSpace)
+                    
+                End With
+                RunBackgroundUpdate()
+            End If
+            
+        End Sub
+        
+        Private Sub OnBoxPlotLegendSelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+            Dim TempGroup As Integer
+            Dim D As Boolean
+            Dim TxT(3) As String
+            
+            TxT(0) = "Grouping Variable"
+            TxT(1) = "Group Levels"
+            TxT(2) = "Value"
+            TxT(3) = "Value"
+            
+            ' Same 1-based map rule as _itemIndexMap: an entry of 0 or less means nothing is
+            ' loaded and no preview refresh runs.
+            TempGroup = _boxLabIndexes(Me.GetCheckedListBoxControl58.SelectedIndex + 1)
+            D = Me.GetCheckedListBoxControl58.GetItemChecked(Me.GetCheckedListBoxControl58.SelectedIndex)
+            
+            If TempGroup > 0 Then
+                
+                With _boxPlot.LegendBP.Lab(TempGroup)
+                    
+                    ' The tick is stored on the model first and gates both option panels.
+                    If D = False Then
+                        .Show = 0
+                        Me.GetPanelControl42.Enabled = False
+                        Me.GetPanelControl60.Enabled = False
+                    Else
+                        .Show = 1
+                        Me.GetPanelControl42.Enabled = True
+                        Me.GetPanelControl60.Enabled = True
+                    End If
+                    
+                    If .ShowByGroups = 0 Then
+                        Me.GetCheckBoxControl56.Checked = False
+                    Else
+                        Me.GetCheckBoxControl56.Checked = True
+                    End If
+                    If .CustomLabel = 0 Then
+                        Me.GetCheckBox5.Checked = False
+                    Else
+                        Me.GetCheckBox5.Checked = True
+                    End If
+                    
+                    If .CustomFont = 0 Then
+                        Me.GetCheckBoxControl84.Checked = False
+                    Else
+                        Me.GetCheckBoxControl84.Checked = True
+                    End If
+                    
+                    If .CustomLayout = 0 Then
+                        Me.GetCheckBoxControl82.Checked = False
+                    Else
+                        Me.GetCheckBoxControl82.Checked = True
+                    End If
+                    
+                    If .CustomSize = 0 Then
+                        Me.GetCheckBox16.Checked = False
+                    Else
+                        Me.GetCheckBox16.Checked = True
+                    End If
+                    
+                    If .NewColumn = 0 Then
+                        Me.GetCheckBoxControl76.Checked = False
+                    Else
+                        Me.GetCheckBoxControl76.Checked = True
+                    End If
+                    
+                    If .ShowVertSpace = 0 Then
+                        Me.GetCheckBoxControl74.Checked = False
+                    Else
+                        Me.GetCheckBoxControl74.Checked = True
+                    End If
+                    
+                    If .CustomTitle = 0 Then
+                        Me.GetCheckBoxControl70.Checked = False
+                    Else
+                        Me.GetCheckBoxControl70.Checked = True
+                    End If
+                    
+                    ' As in the TLab handler, ShowSymbols and LabelOrder must be valid item
+                    ' positions in these combos.
+                    Me.GetComboBoxControl46.SelectedIndex = .ShowSymbols
+                    Me.GetComboBoxControl52.SelectedIndex = .LabelOrder
+                    Me.GetTextBoxControl48.Text = .CombiningText
+                    Me.GetTextBox1.Text = .TxT.Text
+                    Me.GetTextBoxControl68.Text = .title.Text
+                    Me.GetTextBoxControl68.Text = .title.Text
+                    Me.GetSpinBox3.Value = CDec(.SymbolSize)
+                    Me.GetSpinBoxControl72.Value = CDec(.VerticalSpace)
+                    
+                End With
+                
+                RunBackgroundUpdate()
+                
+            End If
+            
+        End Sub
+        
+        Private Sub ArrangeControls()
+            
+            ' With the label and combo hidden, the remaining row is moved to the left edge at x =
+            ' 5, 132 and 180 so no empty gap is left where they stood.
+            Me.GetLabelSlot94.Visible = False
+            Me.GetComboBoxSlot92.Visible = False
+            Me.GetLabelSlot37.Left = CInt(5)
+            Me.GetSpinBoxSlot38.Left = CInt(132)
+            Me.GetLabelSlot36.Left = CInt(180)
+            
+            ' The Tag strings are set here at run time; any code that reads them must match them
+            ' exactly.
+            Me.GetComboBoxSlot96.Tag = "COMMAND20"
+            Me.GetComboBoxSlot92.Tag = "COMMAND51"
+            
+        End Sub
+        
+        Private Sub OnVerticalLabelSelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+            Dim TempGroup As Integer
+            Dim D As Boolean
+            
+            ' The check state is read from the selected row; it is applied only when the mapped
+            ' index passes the range check below.
+            D = Me.GetCheckedList1.GetItemChecked(Me.GetCheckedList1.SelectedIndex)
+            TempGroup = _vLabIndexMap(Me.GetCheckedList1.SelectedIndex + 1)
+            
+            ' Map values outside 1..NumVLab leave the model, the panel and the preview untouched,
+            ' even though the check state has already been read.
+            If TempGroup <= _boxPlot.Legend.NumVLab And TempGroup > 0 Then
+                
+                With _boxPlot.Legend.VLab(TempGroup)
+                    ' Show mirrors the tick, and GetPanel102 is enabled only for a shown vertical
+                    ' label.
+                    If D = False Then
+                        .Show = 0
+                        Me.GetPanel102.Enabled = False
+                    Else
+                        .Show = 1
+                        Me.GetPanel102.Enabled = True
+                    End If
+                    
+                    If .CustomFont = 0 Then
+                        Me.GetCheckBox28.Checked = False
+                    Else
+                        Me.GetCheckBox28.Checked = True
+                    End If
+                    
+                    If .CustomLayout = 0 Then
+                        Me.GetCheckBox27.Checked = False
+                    Else
+                        Me.GetCheckBox27.Checked = True
+                    End If
+                    
+                    If .CustomTitle = 0 Then
+                        Me.GetCheckBox20.Checked = False
+                    Else
+                        Me.GetCheckBox20.Checked = True
+                    End If
+                    
+                    If .CustomWidth = 0 Then
+                        Me.GetCheckBox262.Checked = False
+                    Else
+                        Me.GetCheckBox262.Checked = True
+                    End If
+                    
+                    If .CustomLength = 0 Then
+                        Me.GetCheckBox25.Checked = False
+                    Else
+                        Me.GetCheckBox25.Checked = True
+                    End If
+                    
+                    If .NewColumn = 0 Then
+                        Me.GetCheckBox22.Checked = False
+                    Else
+                        Me.GetCheckBox22.Checked = True
+                    End If
+                    
+                    If .ShowVertSpace = 0 Then
+                        Me.GetCheckBox21.Checked = False
+                    Else
+                        Me.GetCheckBox21.Checked = True
+                    End If
+                    
+                    Me.GetTextBox23.Text = .TxT.Text
+                    Me.GetTextBox19.Text = .title.Text
+                    Me.GetSpinBox13.Value = CDec(.Width)
+                    Me.GetSpinBox122.Value = CDec(.Length)
+                    Me.GetSpinBox11.Value = CDec(.VerticalSpace)
+                    
+                End With
+            End If
+            
+        End Sub
+    End Class
+End Namespace

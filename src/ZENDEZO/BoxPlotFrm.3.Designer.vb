@@ -1,0 +1,60 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class BoxPlotFrm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents panel33 As RenlevoControls.PanelNC
+    Friend WithEvents checkBox2 As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkBox3 As RenlevoControls.CheckBoxNC
+    Friend WithEvents comboBoxNC6 As RenlevoControls.ComboBoxNC
+    Friend WithEvents button1 As RenlevoControls.ButtonNC
+    Friend WithEvents panel35 As RenlevoControls.PanelNC
+    Friend WithEvents checkBox4 As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkBox5 As RenlevoControls.CheckBoxNC
+    Friend WithEvents comboBoxNC7 As RenlevoControls.ComboBoxNC
+    Friend WithEvents button10 As RenlevoControls.ButtonNC
+    Friend WithEvents comboLegend As RenlevoControls.ComboBoxNC
+    Friend WithEvents btnLegendFont As RenlevoControls.ButtonNC
+    Friend WithEvents btnTitleTop1Font As RenlevoControls.ButtonNC
+    Friend WithEvents checkLegend As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkTitleTop1 As RenlevoControls.CheckBoxNC
+    Friend WithEvents btnTitleBottom2Font As RenlevoControls.ButtonNC
+    Friend WithEvents btnTitleTop2Font As RenlevoControls.ButtonNC
+    Friend WithEvents comboTitleBottom2 As RenlevoControls.ComboBoxNC
+    Friend WithEvents checkTitleTop2 As RenlevoControls.CheckBoxNC
+    Friend WithEvents comboTitleBottom1 As RenlevoControls.ComboBoxNC
+    Friend WithEvents comboTitleTop2 As RenlevoControls.ComboBoxNC
+    Friend WithEvents checkTitleBottom2 As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkTitleBottom1 As RenlevoControls.CheckBoxNC
+    Friend WithEvents comboTitleTop1 As RenlevoControls.ComboBoxNC
+    Friend WithEvents btnTitleBottom1Font As RenlevoControls.ButtonNC
+    Friend WithEvents btnInteriorFill As RenlevoControls.SplitButton
+    Friend WithEvents btnBackgroundFill As RenlevoControls.SplitButton
+    Friend WithEvents checkMajorGridX As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkLine1Hort As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkLine2Vert As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkMajorGridY As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkLine1Vert As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkMinorGridY As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkLine2Hort As RenlevoControls.CheckBoxNC
+    Friend WithEvents panelNC7 As RenlevoControls.PanelNC
+    Friend WithEvents btnLeftAxisLabelFont As RenlevoControls.ButtonNC
+    Friend WithEvents comboLeftLabel As RenlevoControls.ComboBoxNC
+    Friend WithEvents btnTopAxisLabelFont As RenlevoControls.ButtonNC
+    Friend WithEvents comboTopLabel As RenlevoControls.ComboBoxNC
+    Friend WithEvents checkBottomLabel As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkRightLabel As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkLeftLabel As RenlevoControls.CheckBoxNC
+    Friend WithEvents panel50 As RenlevoControls.PanelNC
+    Friend WithEvents checkRightLine As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkLeftLine As RenlevoControls.CheckBoxNC
+    Friend WithEvents tabPage10 As System.Windows.Forms.TabPage
+    Friend WithEvents tabButton1 As RenlevoControls.ButtonOrange
+    Friend WithEvents tabPanel10 As RenlevoControls.PanelLabelTop
+    Friend WithEvents tabPage13 As System.Windows.Forms.TabPage
+    Friend WithEvents tabPanel13 As RenlevoControls.PanelLabelTop
+    Friend WithEvents checkBottomLine As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkTopLine As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkTopLabel As RenlevoControls.CheckBoxNC
+    Friend WithEvents btnLeftAxisLine As RenlevoControls.SplitButton
+End Class
+End Namespace

@@ -1,0 +1,175 @@
+Imports Reporting
+
+Namespace ZENDEZO
+    Partial Public NotInheritable Class BoxPlotFrm
+        Inherits Form
+
+        '=========================
+        Private Sub OnInputTextChanged(sender As Object, e As EventArgs)
+            ' Text changes made before the form is ready do not touch the plot settings.
+            If _isReady = True Then
+                Select Case (CType(sender, ComboBox).Name)
+
+                    ' The legend row comes from the selected item's position plus one. With no
+                    ' selection, SelectedIndex is -1, so map entry 0 is read.
+                    Case GetComboBoxNC78().Name : _boxPlot.Legend.TLab(_itemIndexMap(GetCheckedListBox50().SelectedIndex + 1)).TxT.Text = GetComboBoxNC78().Text
+                    Case GetComboBox08().Name : _boxPlot.Axis(0).Label.Text = GetComboBox08().Text
+                    Case GetComboBox26().Name : _boxPlot.Axis(1).Label.Text = GetComboBox26().Text
+                    Case GetComboBox09().Name : _boxPlot.Axis(2).Label.Text = GetComboBox09().Text
+                    Case GetComboBox222().Name : _boxPlot.Axis(3).Label.Text = GetComboBox222().Text
+                    Case GetComboBox07().Name : _boxPlot.Labs.Title1(2).Text = GetComboBox07().Text
+                    Case GetComboBox06().Name : _boxPlot.Labs.Title2(2).Text = GetComboBox06().Text
+                    Case GetComboBox05().Name : _boxPlot.Labs.Title1(3).Text = GetComboBox05().Text
+                    Case GetComboBox04().Name : _boxPlot.Labs.Title2(3).Text = GetComboBox04().Text
+                    Case GetComboBox43().Name : _boxPlot.Labs.Title1(0).Text = GetComboBox43().Text
+                    Case GetComboBox40().Name : _boxPlot.Labs.Title2(0).Text = GetComboBox40().Text
+                    Case GetComboBox35().Name : _boxPlot.Labs.Title1(1).Text = GetComboBox35().Text
+                    Case GetComboBox32().Name : _boxPlot.Labs.Title2(1).Text = GetComboBox32().Text
+                    Case GetComboBox03().Name : _boxPlot.Legend.Label.Text = GetComboBox03().Text
+                    Case GetComboBox42().Name : _boxPlot.Legend.Label2.Text = GetComboBox42().Text
+                    ' The axis 0 reference value is copied to axis 1, so both axes always hold the
+                    ' same limits after this edit.
+                    Case GetComboBox4().Name : _boxPlot.Axis(0).Ref.MaxHold = GetComboBox4().Text : _boxPlot.Axis(1).Ref.MaxHold = _boxPlot.Axis(0).Ref.MaxHold
+                    Case GetComboBox5().Name : _boxPlot.Axis(0).Ref.MinHold = GetComboBox5().Text : _boxPlot.Axis(1).Ref.MinHold = _boxPlot.Axis(0).Ref.MinHold
+                    Case GetComboBox8().Name : _boxPlot.Axis(0).Ref.MaxLineStr = GetComboBox8().Text : _boxPlot.Axis(1).Ref.MaxLineStr = _boxPlot.Axis(0).Ref.MaxLineStr
+                    Case GetComboBox9().Name : _boxPlot.Axis(0).Ref.MinLineStr = GetComboBox9().Text : _boxPlot.Axis(1).Ref.MinLineStr = _boxPlot.Axis(0).Ref.MinLineStr
+                    ' Here axis 3 is the source and axis 2 receives the copy.
+                    Case GetComboBox6().Name : _boxPlot.Axis(3).Ref.MaxLineStr = GetComboBox6().Text : _boxPlot.Axis(2).Ref.MaxLineStr = _boxPlot.Axis(3).Ref.MaxLineStr
+                    Case GetComboBox7().Name : _boxPlot.Axis(3).Ref.MinLineStr = GetComboBox7().Text : _boxPlot.Axis(2).Ref.MinLineStr = _boxPlot.Axis(3).Ref.MinLineStr
+                    Case GetComboBox13().Name : _boxPlot.Axis(3).CrossesAxis = GetComboBox13().Text
+                    Case GetComboBox122().Name : _boxPlot.Axis(2).CrossesAxis = GetComboBox122().Text
+                    Case GetComboBox10().Name : _boxPlot.Axis(0).CrossesAxis = GetComboBox10().Text
+                    Case GetComboBox11().Name : _boxPlot.Axis(1).CrossesAxis = GetComboBox11().Text
+                    ' Marks that the user set a Y data limit, then stores the parsed value.
+                    Case GetComboBoxControl1().Name : _dataLimitsChanged = 1 : _boxPlot.Ex.YMin = SpecialFunctions.ToDouble2(CType(GetComboBoxControl1(), ComboBox).Text)
+                    Case GetComboBoxControl2().Name : _dataLimitsChanged = 1 : _boxPlot.Ex.YMax = SpecialFunctions.ToDouble2(CType(GetComboBoxControl2(), ComboBox).Text)
+                    ' Editing any of the four grid line texts rebuilds the extra lines from all
+                    ' four grid lines, then rebuilds the legend.
+                    Case GetComboBox17().Name : _boxPlot.GridLine1(0).Txt = CType(GetComboBox17(), ComboBox).Text : PlotFormFactory.BuildExtraLines(_boxPlot.NumExtraLines, _boxPlot.ExtraLines, _boxPlot.ExtraLineAddEnds, _boxPlot.GridLine1(0), _boxPlot.GridLine2(0), _boxPlot.GridLine1(1), _boxPlot.GridLine2(1)) : RebuildLegend()
+                    Case GetComboBox14().Name : _boxPlot.GridLine2(0).Txt = CType(GetComboBox14(), ComboBox).Text : PlotFormFactory.BuildExtraLines(_boxPlot.NumExtraLines, _boxPlot.ExtraLines, _boxPlot.ExtraLineAddEnds, _boxPlot.GridLine1(0), _boxPlot.GridLine2(0), _boxPlot.GridLine1(1), _boxPlot.GridLine2(1)) : RebuildLegend()
+                    Case GetComboBox16().Name : _boxPlot.GridLine1(1).Txt = CType(GetComboBox16(), ComboBox).Text : PlotFormFactory.BuildExtraLines(_boxPlot.NumExtraLines, _boxPlot.ExtraLines, _boxPlot.ExtraLineAddEnds, _boxPlot.GridLine1(0), _boxPlot.GridLine2(0), _boxPlot.GridLine1(1), _boxPlot.GridLine2(1)) : RebuildLegend()
+                    Case GetComboBox15().Name : _boxPlot.GridLine2(1).Txt = CType(GetComboBox15(), ComboBox).Text : PlotFormFactory.BuildExtraLines(_boxPlot.NumExtraLines, _boxPlot.ExtraLines, _boxPlot.ExtraLineAddEnds, _boxPlot.GridLine1(0), _boxPlot.GridLine2(0), _boxPlot.GridLine1(1), _boxPlot.GridLine2(1)) : RebuildLegend()
+                    Case GetComboBoxControl49().Name : _boxPlot.ErrBar.Multiplier = GetComboBoxControl49().Text
+                    Case GetComboBoxControl4().Name : _boxPlot.ErrBar.CILevel = GetComboBoxControl4().Text
+                    Case GetComboBoxControl7().Name : _boxPlot.ErrBar.PercentileLow = GetComboBoxControl7().Text
+                    Case GetComboBoxControl6().Name : _boxPlot.ErrBar.PercentileHigh = GetComboBoxControl6().Text
+                End Select
+                ' Runs after every edit, including a sender that matches no case.
+                RunBackgroundUpdate()                                                                                                                        ' Called on 12/13/97 after all general data
+            End If
+        End Sub
+
+        ''' <summary>
+        ''' Only the bin unit box is handled. Its text is parsed by ParseAbsoluteDouble before
+        ''' storing, and the redraw runs after it.
+        ''' </summary>
+        Private Sub OnBinUnitChanged(sender As Object, e As EventArgs)
+            If _isReady = True Then
+                Select Case (CType(sender, ComboBox).Name)
+                    Case GetComboBox3().Name : _boxPlot.HP.BinUnitIn = PlotRenderer3.ParseAbsoluteDouble(CType(GetComboBox3(), ComboBox).Text)
+                End Select
+                RunBackgroundUpdate()      '   must do after any change in data page or another page
+            End If
+        End Sub
+
+        ''' <summary>
+        ''' ItemCheck fires before the item's checked state changes, so each branch reads e.NewValue
+        ''' rather than the list's current state. Each panel's Enabled follows the new check state.
+        ''' </summary>
+        Private Sub OnItemCheck(sender As Object, e As ItemCheckEventArgs)
+            '''' added item check 8/29/2008, removed clicked event
+
+            Dim vRow As Integer
+
+            ' Check events raised while the lists are being filled are ignored here. Unlike the
+            ' text handlers, this method does not test _isReady.
+            If _suppressUpdates = 1 Then Exit Sub    '  this change is an artifact of loading, nevermind
+
+            Select Case CType(sender, CheckedListBox).Name
+                Case GetCheckedListBox09().Name
+                    With _boxPlot.Legend
+
+                        ' GroupOrder turns the list position into a group index. Show is stored as
+                        ' 0 or 1.
+                        If e.NewValue = CheckState.Unchecked Then .GLab(.GroupOrder(e.Index + 1)).Show = 0 : GetPanelSlot43().Enabled = False _
+            Else .GLab(.GroupOrder(e.Index + 1)).Show = 1 : GetPanelSlot43().Enabled = True
+                    End With
+                    RunBackgroundUpdate()
+                Case GetCheckedListBoxControl58().Name
+                    vRow = _boxLabIndexes(e.Index + 1)
+                    ' A mapped row outside 1 to NumLab is ignored, with no show change, panel
+                    ' change or redraw.
+                    If vRow <= _boxPlot.LegendBP.NumLab And vRow > 0 Then
+                        With _boxPlot.LegendBP
+                            If e.NewValue = CheckState.Unchecked Then .Lab(vRow).Show = 0 : GetPanelControl42().Enabled = False : GetPanelControl60().Enabled = False _
+            Else .Lab(vRow).Show = 1 : GetPanelControl42().Enabled = True : GetPanelControl60().Enabled = True
+                        End With
+                        RunBackgroundUpdate()
+                    End If
+
+                Case GetCheckedListBox50().Name
+                    vRow = _itemIndexMap(e.Index + 1)
+                    If vRow <= _boxPlot.Legend.NumTLab And vRow > 0 Then
+                        With _boxPlot.Legend
+                            If e.NewValue = CheckState.Unchecked Then .TLab(vRow).Show = 0 : GetPanelNC522().Enabled = False : GetPanelNC322().Enabled = False _
+            Else .TLab(vRow).Show = 1 : GetPanelNC522().Enabled = True : GetPanelNC322().Enabled = True
+                        End With
+                        RunBackgroundUpdate()
+                    End If
+
+                Case GetCheckedList1().Name
+                    vRow = _vLabIndexMap(e.Index + 1)
+                    If vRow <= _boxPlot.Legend.NumVLab And vRow > 0 Then
+                        With _boxPlot.Legend
+                            If e.NewValue = CheckState.Unchecked Then .VLab(vRow).Show = 0 : GetPanel102().Enabled = False _
+            Else .VLab(vRow).Show = 1 : GetPanel102().Enabled = True
+                        End With
+                        RunBackgroundUpdate()
+                    End If
+
+
+                Case GetCheckedListBox49().Name   ' change 6/7/2017
+                    vRow = _sLabIndexMap(e.Index + 1)
+                    If vRow <= _boxPlot.Legend.NumSLab And vRow > 0 Then
+                        With _boxPlot.Legend
+                            If e.NewValue = CheckState.Unchecked Then .SLab(vRow).Show = 0 : GetPanel30().Enabled = False _
+            Else .SLab(vRow).Show = 1 : GetPanel30().Enabled = True   '   16 Apr 2015
+                        End With
+                        RunBackgroundUpdate()
+                    End If
+
+                Case GetCheckedList2().Name       '  this section added 3/24/06 so you can select lines to edit
+                    ' Lines are indexed directly by position plus one, with no map and no bounds
+                    ' check against NumLines.
+                    With _boxPlot.Line(e.Index + 1)
+                        If e.NewValue = CheckState.Unchecked Then .Active = 0 : get_PanelSix().Enabled = False _
+    Else .Active = 1 : get_PanelSix().Enabled = True
+                    End With
+                    ' The legend labels are reloaded before the redraw, so the redraw uses them
+                    ' after Active has changed.
+                    LoadLegendLabels(_boxPlot.NumLines - 1)
+
+                    RunBackgroundUpdate()
+
+                Case GetCheckedList3().Name
+                    With _boxPlot.ExtraSymbols.Ref(e.Index + 1)
+                        If e.NewValue = CheckState.Unchecked Then .Active = 0 : GetPanelSlot20().Enabled = False _
+            Else .Active = 1 : GetPanelSlot20().Enabled = True
+                    End With
+                    ' The legend symbols are refreshed before the redraw, for the same reason.
+                    UpdateLegendSymbols()
+                    RunBackgroundUpdate()
+
+                Case GetCheckedList4().Name
+                    With _boxPlot.Labs.Comments(e.Index + 1)
+                        If e.NewValue = CheckState.Unchecked Then .Active = 0 : GetPanelSlot9().Enabled = False _
+    Else .Active = 1 : GetPanelSlot9().Enabled = True
+                    End With
+
+                    RunBackgroundUpdate()
+            End Select
+
+        End Sub
+
+    End Class
+End Namespace

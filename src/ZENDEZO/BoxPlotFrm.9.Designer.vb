@@ -1,0 +1,61 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class BoxPlotFrm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents labelPercentilePlotWidth As RenlevoControls.LabelNC
+    Friend WithEvents panelDensityPlotWidth As RenlevoControls.PanelNC
+    Friend WithEvents spinDensityPercentWidth As RenlevoControls.SpinBoxNC
+    Friend WithEvents label1072 As RenlevoControls.LabelNC
+    Friend WithEvents labelDensityPlotWidth As RenlevoControls.LabelNC
+    Friend WithEvents label109 As RenlevoControls.LabelNC
+    Friend WithEvents label88 As RenlevoControls.LabelNC
+    Friend WithEvents spinErrorBarCrossbarPercentWidth As RenlevoControls.SpinBoxNC
+    Friend WithEvents panelNC117 As RenlevoControls.PanelNC
+    Friend WithEvents spinGapAddedPlots As RenlevoControls.SpinBoxNC
+    Friend WithEvents label77 As RenlevoControls.LabelNC
+    Friend WithEvents label110 As RenlevoControls.LabelNC
+    Friend WithEvents checkOverlayAddedPlots As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkConnectWithinMeans As RenlevoControls.CheckBoxNC
+    Friend WithEvents btnConnectWithinMeans As RenlevoControls.ButtonNC
+    Friend WithEvents btnConnectMeans As RenlevoControls.SplitButton
+    Friend WithEvents btnConnectBetweenMeans As RenlevoControls.ButtonNC
+    Friend WithEvents checkConnectBetweenMeans As RenlevoControls.CheckBoxNC
+    Friend WithEvents tabPage5b As System.Windows.Forms.TabPage
+    Friend WithEvents panelNC132 As RenlevoControls.PanelNC
+    Friend WithEvents panelNC138 As RenlevoControls.PanelNC
+    Friend WithEvents panelNC147 As RenlevoControls.PanelNC
+    Friend WithEvents panelNC149 As RenlevoControls.PanelNC
+    Friend WithEvents comboPLabelShowSeg As RenlevoControls.ComboBoxNC
+    Friend WithEvents textBoxPSeparator As RenlevoControls.TextBoxNC
+    Friend WithEvents label112 As RenlevoControls.LabelNC
+    Friend WithEvents comboPLabelOrder As RenlevoControls.ComboBoxNC
+    Friend WithEvents label113 As RenlevoControls.LabelNC
+    Friend WithEvents checkShowBySegment As RenlevoControls.CheckBoxNC
+    Friend WithEvents listBoxPercentiles As System.Windows.Forms.CheckedListBox
+    Friend WithEvents panelNC157 As RenlevoControls.PanelNC
+    Friend WithEvents panelNC158 As RenlevoControls.PanelNC
+    Friend WithEvents btnPTitleLayout As RenlevoControls.ButtonNC
+    Friend WithEvents btnPTitleFont As RenlevoControls.ButtonNC
+    Friend WithEvents textBoxPTitle As RenlevoControls.TextBoxNC
+    Friend WithEvents checkPTitle As RenlevoControls.CheckBoxNC
+    Friend WithEvents spinPLabVSpace As RenlevoControls.SpinBoxNC
+    Friend WithEvents checkPVSpace As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkPNewCol As RenlevoControls.CheckBoxNC
+    Friend WithEvents btnPLabelShiftI As RenlevoControls.ButtonNC
+    Friend WithEvents btnPLabelFontI As RenlevoControls.ButtonNC
+    Friend WithEvents checkPLayout As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkPFont As RenlevoControls.CheckBoxNC
+    Friend WithEvents headingUnderline32 As RenlevoControls.HeadingUnderline
+    Friend WithEvents panelNC186 As RenlevoControls.PanelNC
+    Friend WithEvents headingUnderline53 As RenlevoControls.HeadingUnderline
+    Friend WithEvents panelNC195 As RenlevoControls.PanelNC
+    Friend WithEvents label118 As RenlevoControls.LabelNC
+    Friend WithEvents comboPLabelColorSource As RenlevoControls.ComboBoxNC
+    Friend WithEvents btnPlabelShift As RenlevoControls.ButtonNC
+    Friend WithEvents btnPLabelFont As RenlevoControls.ButtonNC
+    Friend WithEvents headingUnderline66 As RenlevoControls.HeadingUnderline
+    Friend WithEvents label115 As RenlevoControls.LabelNC
+    Friend WithEvents comboPDisplayAs As RenlevoControls.ComboBoxNC
+    Friend WithEvents label116 As RenlevoControls.LabelNC
+End Class
+End Namespace

@@ -1,0 +1,278 @@
+Imports System.IO
+
+Namespace ZENDEZO
+    Partial Public NotInheritable Class CFPlotFrm
+        Inherits System.Windows.Forms.Form
+        ''' <summary>
+        ''' Every legend radio button shares this handler, and a change raises CheckedChanged on
+        ''' both the old and the new button, so only the button that is now checked is acted on.
+        ''' </summary>
+        Private Sub LegendPositionChanged(ByVal d As Object, ByVal e As System.EventArgs)
+            ' Handlers do nothing until _initialized is set, so changes made while the form fills
+            ' its controls are not applied to the plot.
+            If _initialized Then
+                If CType(d, RadioButton).Checked = True Then
+                    Dim W As String
+                    W = CType(d, RadioButton).Name
+                    ' Buttons are matched by Name. Inside 0 takes outside positions 0 to 11 and 13
+                    ' to 16, and Inside 1 takes inside positions 0 to 5, 7, 10 and 12, so the
+                    ' number stored depends on which branch a button sits in, not on its place in
+                    ' this list.
+                    If W = get_BarRadio().Name Then
+                        _scatterPlot.Legend.Inside = 0
+                        _scatterPlot.Legend.Position = 0
+                    ElseIf W = get_LineRadio().Name Then
+                        _scatterPlot.Legend.Inside = 0
+                        _scatterPlot.Legend.Position = 1
+                    ElseIf W = get_ScatterRadio().Name Then
+                        _scatterPlot.Legend.Inside = 0
+                        _scatterPlot.Legend.Position = 2
+                    ElseIf W = get_DottedRadio().Name Then
+                        _scatterPlot.Legend.Inside = 0
+                        _scatterPlot.Legend.Position = 3
+                    ElseIf W = get_DashedRadio().Name Then
+                        _scatterPlot.Legend.Inside = 0
+                        _scatterPlot.Legend.Position = 4
+                    ElseIf W = get_SolidRadio().Name Then
+                        _scatterPlot.Legend.Inside = 0
+                        _scatterPlot.Legend.Position = 5
+                    ElseIf W = get_LeftRadio().Name Then
+                        _scatterPlot.Legend.Inside = 0
+                        _scatterPlot.Legend.Position = 6
+                    ElseIf W = get_GridRadio().Name Then
+                        _scatterPlot.Legend.Inside = 0
+                        _scatterPlot.Legend.Position = 7
+                    ElseIf W = get_LogRadio().Name Then
+                        _scatterPlot.Legend.Inside = 0
+                        _scatterPlot.Legend.Position = 8
+                    ElseIf W = get_BottomRadio().Name Then
+                        _scatterPlot.Legend.Inside = 0
+                        _scatterPlot.Legend.Position = 9
+                    ElseIf W = get_TopRadio().Name Then
+                        _scatterPlot.Legend.Inside = 0
+                        _scatterPlot.Legend.Position = 10
+                    ElseIf W = get_RightRadio().Name Then
+                        _scatterPlot.Legend.Inside = 0
+                        _scatterPlot.Legend.Position = 11
+                    ElseIf W = GetRadioButton4().Name Then
+                        _scatterPlot.Legend.Inside = 0
+                        _scatterPlot.Legend.Position = 13
+                    ElseIf W = GetRadioButton3().Name Then
+                        _scatterPlot.Legend.Inside = 0
+                        _scatterPlot.Legend.Position = 14
+                    ElseIf W = GetRadioButton2().Name Then
+                        _scatterPlot.Legend.Inside = 0
+                        _scatterPlot.Legend.Position = 15
+                    ElseIf W = GetRadioButton1().Name Then
+                        _scatterPlot.Legend.Inside = 0
+                        _scatterPlot.Legend.Position = 16
+                    ElseIf W = get_LinearRadio().Name Then
+                        _scatterPlot.Legend.Inside = 1
+                        _scatterPlot.Legend.Position = 0
+                    ElseIf W = get_ErrorRadio().Name Then
+                        _scatterPlot.Legend.Inside = 1
+                        _scatterPlot.Legend.Position = 1
+                    ElseIf W = get_MarkerRadio().Name Then
+                        _scatterPlot.Legend.Inside = 1
+                        _scatterPlot.Legend.Position = 2
+                    ElseIf W = get_ArcRadio().Name Then
+                        _scatterPlot.Legend.Inside = 1
+                        _scatterPlot.Legend.Position = 3
+                    ElseIf W = get_PieRadio().Name Then
+                        _scatterPlot.Legend.Inside = 1
+                        _scatterPlot.Legend.Position = 4
+                    ElseIf W = get_AreaRadio().Name Then
+                        _scatterPlot.Legend.Inside = 1
+                        _scatterPlot.Legend.Position = 5
+                    ElseIf W = get_HistogramRadio().Name Then
+                        _scatterPlot.Legend.Inside = 1
+                        _scatterPlot.Legend.Position = 7
+                    ElseIf W = get_BoxRadio().Name Then
+                        _scatterPlot.Legend.Inside = 1
+                        _scatterPlot.Legend.Position = 12
+                    ElseIf W = get_RadarRadio().Name Then
+                        _scatterPlot.Legend.Inside = 1
+                        _scatterPlot.Legend.Position = 10
+                    End If
+                    ' Every position change redraws, even when the same position is chosen again.
+                    StartBackgroundRedraw()
+                End If
+            End If
+        End Sub
+        Private Sub OnCustomChanged(ByVal d As Object, ByVal e As System.EventArgs)
+            If _initialized Then
+                ' Automatic mode stores Custom 0 and disables PanelNC6. Either mode sets
+                ' _exUpdateFlag to 1.
+                If GetRadioExampleAuto().Checked = True Then
+                    _scatterPlot.Ex.Custom = 0
+                    _exUpdateFlag = 1
+                    GetPanelNC6().Enabled = False
+                Else
+                    _scatterPlot.Ex.Custom = 1
+                    _exUpdateFlag = 1
+                    GetPanelNC6().Enabled = True
+                End If
+                StartBackgroundRedraw()
+            End If
+        End Sub
+        Private Sub ComboBoxChanged2(ByVal d As Object, ByVal e As System.EventArgs)
+            Dim ID As Integer
+            Dim Q As Integer
+            If _initialized Then
+                ' Most options store the combo's SelectedIndex as is, so reordering a combo's
+                ' items changes the values written to the plot and to saved files.
+                Select Case CType(d, ComboBox).Name
+                    Case GetDropDownFillToConnect().Name : _scatterPlot.ConnFill.FillDirection = GetDropDownFillToConnect().SelectedIndex
+                    Case GetDropDownFillToLinReg().Name : _scatterPlot.RegFill.FillDirection = GetDropDownFillToLinReg().SelectedIndex
+                    Case GetDropDownFillToLoess().Name : _scatterPlot.LoessFill.FillDirection = GetDropDownFillToLoess().SelectedIndex
+                    Case GetDropDownFillToSpline().Name : _scatterPlot.SplineFill.FillDirection = GetDropDownFillToSpline().SelectedIndex
+                    Case get_FontComboBox().Name : _scatterPlot.ConnLine.Option1 = get_FontComboBox().SelectedIndex
+                    Case GetComboBox39().Name : _scatterPlot.Legend.VLabColorSource = GetComboBox39().SelectedIndex
+                    Case GetComboBox1().Name : _scatterPlot.Legend.VLabWidthSource = GetComboBox1().SelectedIndex
+                        ' A width source of 0 disables Panel43, so its settings can't be edited.
+                        If _scatterPlot.Legend.VLabWidthSource = 0 Then
+                            GetPanel43().Enabled = False
+                        Else
+                            GetPanel43().Enabled = True
+                        End If
+                    Case GetComboBox45().Name : _scatterPlot.Legend.SLabColorSource = GetComboBox45().SelectedIndex
+                    Case get_PlotTypeComboBox().Name : _scatterPlot.Legend.ActiveOnlyIfMultiGroups = get_PlotTypeComboBox().SelectedIndex
+                    Case ComboBoxSix().Name
+                        ' The choice applies to the group selected in CheckedList1, not to the
+                        ' whole legend.
+                        Q = _groupIds(get_CheckedList1().SelectedIndex + 1)
+                        _scatterPlot.Legend.TLab(Q).ShowSymbols = ComboBoxSix().SelectedIndex
+                    Case ComboBoxSeven().Name
+                        ' _groupIds is read one place past the list index, so list row 0 uses
+                        ' _groupIds(1).
+                        ID = _groupIds(get_CheckedList1().SelectedIndex + 1)
+                        _scatterPlot.Legend.TLab(ID).LabelOrder = ComboBoxSeven().SelectedIndex
+                    Case ComboBoxNine().Name
+                        _scatterPlot.Legend.EntryDirection = ComboBoxNine().SelectedIndex
+                    Case ComboBoxEight().Name
+                        _scatterPlot.Legend.NumColumns = ComboBoxEight().SelectedIndex
+                    Case GetComboBox082().Name
+                        _scatterPlot.Legend.TLabColorSource = GetComboBox082().SelectedIndex
+                    Case GetComboBox062().Name
+                        _scatterPlot.Legend.TLabWidthSource = GetComboBox062().SelectedIndex
+                        ' A width source of 0 disables Panel21, in the same way as the VLab width
+                        ' source.
+                        If _scatterPlot.Legend.TLabWidthSource = 0 Then
+                            GetPanel21().Enabled = False
+                        Else
+                            GetPanel21().Enabled = True
+                        End If
+                    Case GetComboBox012().Name : _scatterPlot.Legend.GLabColorSource = GetComboBox012().SelectedIndex
+                    Case ComboBoxTwo().Name : _scatterPlot.Legend.GLabUseActualSymSize = ComboBoxTwo().SelectedIndex
+                    Case ComboBoxThree().Name : _scatterPlot.Legend.GLabSymDisplayType = ComboBoxThree().SelectedIndex
+                    Case ComboBoxFive().Name : _scatterPlot.Legend.SLabUseActualSymSize = ComboBoxFive().SelectedIndex
+                    Case ComboBoxFour().Name : _scatterPlot.Legend.SLabDisplayAsSquares = ComboBoxFour().SelectedIndex
+                    Case ComboBoxOne().Name : _scatterPlot.Legend.VertSpacingType = ComboBoxOne().SelectedIndex
+                    Case GetComboBox01().Name
+                        _scatterPlot.Axis(2).LogBaseId = GetComboBox01().SelectedIndex
+                        ' Axes 2 and 3 always share one log base and one log format, so both are
+                        ' written from the same combo.
+                        _scatterPlot.Axis(3).LogBaseId = _scatterPlot.Axis(2).LogBaseId
+                    Case GetComboBox022().Name
+                        _scatterPlot.Axis(2).LogFormat = GetComboBox022().SelectedIndex
+                        _scatterPlot.Axis(3).LogFormat = _scatterPlot.Axis(2).LogFormat
+                    Case GetComboBox12().Name : ApplyAxisScale(0)
+                    Case GetComboBox04().Name
+                        _scatterPlot.Axis(0).LogBaseId = GetComboBox04().SelectedIndex
+                        ' Axes 0 and 1 are kept paired in the same way as axes 2 and 3.
+                        _scatterPlot.Axis(1).LogBaseId = _scatterPlot.Axis(0).LogBaseId
+                    Case GetComboBox05().Name
+                        _scatterPlot.Axis(0).LogFormat = GetComboBox05().SelectedIndex
+                        _scatterPlot.Axis(1).LogFormat = _scatterPlot.Axis(0).LogFormat
+                    Case GetComboBox03().Name : ApplyAxisScale(1)
+                End Select
+                StartBackgroundRedraw()
+            End If
+        End Sub
+        Private Sub OnPlotClicked(ByVal d As Object, ByVal e As System.EventArgs)
+            ' DoEvents handles queued window messages before the wait cursor appears and the reset
+            ' starts.
+            Application.DoEvents()
+            Cursor.Current = Cursors.WaitCursor
+            ' The plot is reset to the defaults for the input's subtype, then the input's axis
+            ' labels are applied again before the controls are reloaded.
+            _scatterPlot.Initialize(_plotInput.SPL.PlotSubType)
+            Reporting.AxisHelper.ApplyAxisLabels(_scatterPlot.Axis, _plotInput.SPL.Labels)
+            InitLabels()
+            ' _isLoading is 1 only while InitializeEventHandlers runs.
+            _isLoading = 1
+            InitializeEventHandlers()
+            _isLoading = 0
+            Cursor.Current = Cursors.Default
+            StartBackgroundRedraw()
+        End Sub
+        Private Sub OnOpenClicked(ByVal d As Object, ByVal e As System.EventArgs)
+            Dim O As New OpenFileDialog
+            Dim Str As StreamReader
+            Dim Txt As String
+            With O
+                .Filter = "RENLEVO files (*.RENLEVO)|*.renlevo|All Files (*.*)|*.*"
+                .Title = "Open RENLEVO Scatter Plot Graph (.RENLEVO) File"
+                ' CategoryNameFormat holds the last folder used, and both the open and save
+                ' dialogs start there.
+                .InitialDirectory = Reporting.GlobalSettings.CategoryNameFormat
+                If .ShowDialog = Windows.Forms.DialogResult.OK Then
+                    Reporting.GlobalSettings.CategoryNameFormat = Reporting.PathHelper.GetDirectory(.FileName)
+                    Str = New StreamReader(O.FileName)
+                    Txt = Str.ReadToEnd
+                    ' The subtype is always taken from the plot input and is set before the file
+                    ' text is parsed.
+                    _scatterPlot.PlotSubType = _plotInput.SPL.PlotSubType
+                    _scatterPlot.ParseDelimitedSpecAlt(Reporting.FormatTextConverter.FromFileText(Txt))
+                    _isLoading = 1
+                    InitializeEventHandlers()
+                    _isLoading = 0
+                    StartBackgroundRedraw()
+                    Str.Close()
+                End If
+            End With
+        End Sub
+        Private Sub OnSaveClicked(ByVal d As Object, ByVal e As System.EventArgs)
+            Dim O As New System.Windows.Forms.SaveFileDialog()
+            Dim Str As StreamWriter
+            With O
+                .Filter = "RENLEVO files (*.RENLEVO)|*.renlevo|All Files (*.*)|*.*"
+                .Title = "Save RENLEVO Scatter Plot Graph (.RENLEVO) File"
+                ' The default name adds the counter to "SPLPlot", so a count of 3 gives
+                ' "SPLPlot3". The count goes up only after a save is confirmed.
+                .FileName = "SPLPlot" & Reporting.GlobalSettings.MinimumTrialCount
+                .InitialDirectory = Reporting.GlobalSettings.CategoryNameFormat
+                If .ShowDialog = Windows.Forms.DialogResult.OK Then
+                    Reporting.GlobalSettings.CategoryNameFormat = Reporting.PathHelper.GetDirectory(.FileName)
+                    Reporting.GlobalSettings.MinimumTrialCount += 1
+                    ' False means an existing file is overwritten, not appended to.
+                    Str = New StreamWriter(O.FileName, False)
+                    Str.Write(Reporting.FormatTextConverter.ToFileText(_scatterPlot.SerializeBasic()))
+                    Str.Close()
+                End If
+            End With
+        End Sub
+        Private Sub OnOkClicked(ByVal d As Object, ByVal e As System.EventArgs)
+            ' OK sets _isInteractive to False and writes the settings back to InString. Cancel
+            ' sets it to True and leaves InString as it was.
+            _isInteractive = False
+            _plotInput.InString = _scatterPlot.SerializeBasic()
+            Me.Close()
+        End Sub
+        Private Sub OnCancelClicked(ByVal d As Object, ByVal e As System.EventArgs)
+            _isInteractive = True
+            Me.Close()
+        End Sub
+        Private Sub OnFirstHelpClicked(ByVal d As Object, ByVal e As System.EventArgs)
+            Reporting.HelpLauncher.OpenHelpTopic("&Connected_Line_Fill", 0)
+        End Sub
+        Private Sub OnSecondHelpClicked(ByVal d As Object, ByVal e As System.EventArgs)
+            Reporting.HelpLauncher.OpenHelpTopic("&Regression_Fill", 0)
+        End Sub
+        Private Sub OnSplitButtonClicked(ByVal d As Object, ByVal e As System.EventArgs)
+            Dim T As RenlevoControls.SplitButton
+            T = CType(d, RenlevoControls.SplitButton)
+            Reporting.PlotRenderer3.ConfigureSplitButton(T)
+        End Sub
+    End Class
+End Namespace

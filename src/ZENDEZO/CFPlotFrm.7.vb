@@ -1,0 +1,257 @@
+Namespace ZENDEZO
+	Partial Public NotInheritable Class CFPlotFrm
+		Inherits System.Windows.Forms.Form
+
+		Private Sub ComboBoxChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+			Dim Z As String
+			' Changes raised while the combo boxes are still being filled are ignored, so setup
+			' neither writes into the plot nor starts a redraw.
+			If Not _initialized Then Exit Sub
+
+			Z = CType(sender, System.Windows.Forms.ComboBox).Name
+
+			If Z = GetComboBox22().Name Then
+				' SelectedIndex is zero-based and _groupIds starts at 1, hence the +1; the caption
+				' goes to whichever title group is selected in CheckedList1.
+				_scatterPlot.Legend.TLab(_groupIds(get_CheckedList1().SelectedIndex + 1)).TxT.Text = CType(GetComboBox22(), System.Windows.Forms.ComboBox).Text
+			ElseIf Z = GetComboBox013().Name Then
+				_scatterPlot.Axis(0).Label.Text = CType(GetComboBox013(), System.Windows.Forms.ComboBox).Text
+			ElseIf Z = GetComboBox2().Name Then
+				_scatterPlot.Axis(1).Label.Text = CType(GetComboBox2(), System.Windows.Forms.ComboBox).Text
+			ElseIf Z = GetComboBox02().Name Then
+				_scatterPlot.Axis(2).Label.Text = CType(GetComboBox02(), System.Windows.Forms.ComboBox).Text
+			ElseIf Z = GetComboBox19().Name Then
+				_scatterPlot.Axis(3).Label.Text = CType(GetComboBox19(), System.Windows.Forms.ComboBox).Text
+
+				'Titles
+			ElseIf Z = GetComboBoxNC31().Name Then
+				_scatterPlot.Labs.Title1(2).Text = CType(GetComboBoxNC31(), System.Windows.Forms.ComboBox).Text
+			ElseIf Z = GetComboBoxNC28().Name Then
+				_scatterPlot.Labs.Title2(2).Text = CType(GetComboBoxNC28(), System.Windows.Forms.ComboBox).Text
+
+			ElseIf Z = GetComboBoxNC27().Name Then
+				_scatterPlot.Labs.Title1(3).Text = CType(GetComboBoxNC27(), System.Windows.Forms.ComboBox).Text
+			ElseIf Z = GetComboBoxNC25().Name Then
+				_scatterPlot.Labs.Title2(3).Text = CType(GetComboBoxNC25(), System.Windows.Forms.ComboBox).Text
+
+			ElseIf Z = GetComboSlot18().Name Then
+				_scatterPlot.Labs.Title1(0).Text = CType(GetComboSlot18(), System.Windows.Forms.ComboBox).Text
+			ElseIf Z = GetComboSlot15().Name Then
+				_scatterPlot.Labs.Title2(0).Text = CType(GetComboSlot15(), System.Windows.Forms.ComboBox).Text
+
+			ElseIf Z = GetComboSlot10().Name Then
+				_scatterPlot.Labs.Title1(1).Text = CType(GetComboSlot10(), System.Windows.Forms.ComboBox).Text
+			ElseIf Z = GetComboSlot07().Name Then
+				_scatterPlot.Labs.Title2(1).Text = CType(GetComboSlot07(), System.Windows.Forms.ComboBox).Text
+
+			ElseIf Z = GetComboBoxNC18().Name Then
+				_scatterPlot.Legend.Label.Text = CType(GetComboBoxNC18(), System.Windows.Forms.ComboBox).Text
+			ElseIf Z = ComboBoxTen().Name Then
+				_scatterPlot.Legend.Label2.Text = CType(ComboBoxTen(), System.Windows.Forms.ComboBox).Text
+			ElseIf Z = GetComboBox08().Name Then
+				' Reference limits are kept in pairs: axes 0 and 1 always share the same values,
+				' and so do axes 3 and 2. Edit both members of a pair together.
+				_scatterPlot.Axis(0).Ref.MaxHold = CType(GetComboBox08(), System.Windows.Forms.ComboBox).Text
+				_scatterPlot.Axis(1).Ref.MaxHold = _scatterPlot.Axis(0).Ref.MaxHold
+				' Only reference-limit and axis-range edits set this flag; label, title,
+				' line-style and crossing edits leave it unchanged.
+				_exUpdateFlag = 1
+			ElseIf Z = GetComboBox09().Name Then
+				_scatterPlot.Axis(0).Ref.MinHold = CType(GetComboBox09(), System.Windows.Forms.ComboBox).Text
+				_scatterPlot.Axis(1).Ref.MinHold = _scatterPlot.Axis(0).Ref.MinHold
+				_exUpdateFlag = 1
+			ElseIf Z = GetComboBox06().Name Then
+				_scatterPlot.Axis(3).Ref.MaxHold = CType(GetComboBox06(), System.Windows.Forms.ComboBox).Text
+				_scatterPlot.Axis(2).Ref.MaxHold = _scatterPlot.Axis(3).Ref.MaxHold
+				_exUpdateFlag = 1
+			ElseIf Z = GetComboBox07().Name Then
+				_scatterPlot.Axis(3).Ref.MinHold = CType(GetComboBox07(), System.Windows.Forms.ComboBox).Text
+				_scatterPlot.Axis(2).Ref.MinHold = _scatterPlot.Axis(3).Ref.MinHold
+				_exUpdateFlag = 1
+
+			ElseIf Z = GetComboBox122().Name Then
+				_scatterPlot.Axis(0).Ref.MaxLineStr = CType(GetComboBox122(), System.Windows.Forms.ComboBox).Text
+				_scatterPlot.Axis(1).Ref.MaxLineStr = _scatterPlot.Axis(0).Ref.MaxLineStr
+			ElseIf Z = GetComboBox13().Name Then
+				_scatterPlot.Axis(0).Ref.MinLineStr = CType(GetComboBox13(), System.Windows.Forms.ComboBox).Text
+				_scatterPlot.Axis(1).Ref.MinLineStr = _scatterPlot.Axis(0).Ref.MinLineStr
+			ElseIf Z = GetComboBox10().Name Then
+				_scatterPlot.Axis(3).Ref.MaxLineStr = CType(GetComboBox10(), System.Windows.Forms.ComboBox).Text
+				_scatterPlot.Axis(2).Ref.MaxLineStr = _scatterPlot.Axis(3).Ref.MaxLineStr
+			ElseIf Z = GetComboBox11().Name Then
+				_scatterPlot.Axis(3).Ref.MinLineStr = CType(GetComboBox11(), System.Windows.Forms.ComboBox).Text
+				_scatterPlot.Axis(2).Ref.MinLineStr = _scatterPlot.Axis(3).Ref.MinLineStr
+
+			ElseIf Z = GetComboBox17().Name Then
+				_scatterPlot.Axis(3).CrossesAxis = CType(GetComboBox17(), System.Windows.Forms.ComboBox).Text
+			ElseIf Z = GetComboBox16().Name Then
+				_scatterPlot.Axis(2).CrossesAxis = CType(GetComboBox16(), System.Windows.Forms.ComboBox).Text
+
+			ElseIf Z = GetComboBox14().Name Then
+				_scatterPlot.Axis(0).CrossesAxis = CType(GetComboBox14(), System.Windows.Forms.ComboBox).Text
+			ElseIf Z = GetComboBox15().Name Then
+				_scatterPlot.Axis(1).CrossesAxis = CType(GetComboBox15(), System.Windows.Forms.ComboBox).Text
+
+			ElseIf Z = GetSelectionBox5().Name Then
+				' The flag is set before CDbl runs. Empty or non-numeric text makes CDbl throw,
+				' which leaves the flag at 1 and the range unchanged.
+				_exUpdateFlag = 1
+				_scatterPlot.Ex.XMin = CDbl(CType(GetSelectionBox5(), System.Windows.Forms.ComboBox).Text)
+			ElseIf Z = GetSelectionBox4().Name Then
+				_exUpdateFlag = 1
+				_scatterPlot.Ex.XMax = CDbl(CType(GetSelectionBox4(), System.Windows.Forms.ComboBox).Text)
+
+			ElseIf Z = GetSelectionBox7().Name Then
+				_exUpdateFlag = 1
+				_scatterPlot.Ex.YMin = CDbl(CType(GetSelectionBox7(), System.Windows.Forms.ComboBox).Text)
+			ElseIf Z = GetSelectionBox6().Name Then
+				_exUpdateFlag = 1
+				_scatterPlot.Ex.YMax = CDbl(CType(GetSelectionBox6(), System.Windows.Forms.ComboBox).Text)
+
+			ElseIf Z = GetSelectionBox3().Name Then
+				_scatterPlot.GridLine1(0).Txt = CType(GetSelectionBox3(), System.Windows.Forms.ComboBox).Text
+				' Any grid line text change rebuilds all extra lines from all four grid line
+				' settings. The legend is then rebuilt because it lists those lines.
+				Call Reporting.PlotFormFactory.BuildExtraLines(_scatterPlot.NumExtraLines, _scatterPlot.ExtraLines, _scatterPlot.ExtraLineAddEnds, _scatterPlot.GridLine1(0), _scatterPlot.GridLine2(0), _scatterPlot.GridLine1(1), _scatterPlot.GridLine2(1))
+				Call RebuildLegend()
+			ElseIf Z = GetComboBox18().Name Then
+				_scatterPlot.GridLine2(0).Txt = CType(GetComboBox18(), System.Windows.Forms.ComboBox).Text
+				Call Reporting.PlotFormFactory.BuildExtraLines(_scatterPlot.NumExtraLines, _scatterPlot.ExtraLines, _scatterPlot.ExtraLineAddEnds, _scatterPlot.GridLine1(0), _scatterPlot.GridLine2(0), _scatterPlot.GridLine1(1), _scatterPlot.GridLine2(1))
+				Call RebuildLegend()
+
+			ElseIf Z = GetSelectionBox2().Name Then
+				_scatterPlot.GridLine1(1).Txt = CType(GetSelectionBox2(), System.Windows.Forms.ComboBox).Text
+				Call Reporting.PlotFormFactory.BuildExtraLines(_scatterPlot.NumExtraLines, _scatterPlot.ExtraLines, _scatterPlot.ExtraLineAddEnds, _scatterPlot.GridLine1(0), _scatterPlot.GridLine2(0), _scatterPlot.GridLine1(1), _scatterPlot.GridLine2(1))
+				Call RebuildLegend()
+			ElseIf Z = GetSelectionBox1().Name Then
+				_scatterPlot.GridLine2(1).Txt = CType(GetSelectionBox1(), System.Windows.Forms.ComboBox).Text
+				Call Reporting.PlotFormFactory.BuildExtraLines(_scatterPlot.NumExtraLines, _scatterPlot.ExtraLines, _scatterPlot.ExtraLineAddEnds, _scatterPlot.GridLine1(0), _scatterPlot.GridLine2(0), _scatterPlot.GridLine1(1), _scatterPlot.GridLine2(1))
+				Call RebuildLegend()
+
+			End If
+
+			' Every handled box, and any box name not matched above, ends with a redraw.
+			Call StartBackgroundRedraw()
+
+		End Sub
+
+		''' <summary>
+		''' ItemCheck fires before the list updates its check state, so e.NewValue is the only
+		''' reliable source for the new state.
+		''' </summary>
+		Private Sub CheckItemChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs)
+			Dim Z As String
+			Z = CType(sender, System.Windows.Forms.CheckedListBox).Name
+
+			If Z = get_CheckedList4().Name Then
+				' GroupOrder maps the one-based list position to the GLab entry.
+				With _scatterPlot.Legend.GLab(_scatterPlot.Legend.GroupOrder(e.Index + 1))
+					If e.NewValue = CheckState.Unchecked Then
+						' Each edit panel is enabled only while its item is shown, so settings for
+						' hidden items cannot be edited.
+						.Show = 0
+						GetPanel36().Enabled = False
+					Else
+						.Show = 1
+						GetPanel36().Enabled = True
+					End If
+				End With
+				Call StartBackgroundRedraw()
+			ElseIf Z = get_CheckedList1().Name Then
+				Dim k As Integer
+				k = _groupIds(e.Index + 1)
+				' Indices outside 1 to NumTLab skip both the change and the redraw.
+				If ((k <= _scatterPlot.Legend.NumTLab) And (k > 0)) Then
+					With _scatterPlot.Legend.TLab(k)
+						If e.NewValue = CheckState.Unchecked Then
+							.Show = 0
+							GetPanel35().Enabled = False
+							get_Panel4().Enabled = False
+						Else
+							.Show = 1
+							GetPanel35().Enabled = True
+							get_Panel4().Enabled = True
+						End If
+					End With
+					Call StartBackgroundRedraw()
+				End If
+			ElseIf Z = get_CheckedList3().Name Then
+				Dim k As Integer
+				k = _groupValues(e.Index + 1)
+				' Same range rule as the title groups, with the bound taken from NumVLab.
+				If ((k <= _scatterPlot.Legend.NumVLab) And (k > 0)) Then
+					With _scatterPlot.Legend.VLab(k)
+						If e.NewValue = CheckState.Unchecked Then
+							.Show = 0
+							GetPanel50().Enabled = False
+						Else
+							.Show = 1
+							GetPanel50().Enabled = True
+						End If
+					End With
+					Call StartBackgroundRedraw()
+				End If
+			ElseIf Z = get_CheckedList2().Name Then
+				Dim k As Integer
+				k = _sLabIndex(e.Index + 1)
+				' Same range rule, with the bound taken from NumSLab.
+				If ((k <= _scatterPlot.Legend.NumSLab) And (k > 0)) Then
+					With _scatterPlot.Legend.SLab(k)
+						If e.NewValue = CheckState.Unchecked Then
+							.Show = 0
+							GetPanel63().Enabled = False
+						Else
+							.Show = 1
+							GetPanel63().Enabled = True
+						End If
+					End With
+					Call StartBackgroundRedraw()
+				End If
+
+			ElseIf Z = get_CheckedList5().Name Then
+				' Lines are indexed from 1, while list positions start at 0.
+				With _scatterPlot.Line(e.Index + 1)
+					If e.NewValue = CheckState.Unchecked Then
+						.Active = 0
+						get_ContentPanel().Enabled = False
+					Else
+						.Active = 1
+						get_ContentPanel().Enabled = True
+					End If
+				End With
+
+				' The line legend depends on which lines are active, so it is refilled before the
+				' redraw.
+				Call FillLegendVerticalLabels(_scatterPlot.NumLines - 1)
+				Call StartBackgroundRedraw()
+			ElseIf Z = get_CheckedList6().Name Then
+				With _scatterPlot.ExtraSymbols.Ref(e.Index + 1)
+					If e.NewValue = CheckState.Unchecked Then
+						.Active = 0
+						GetPanel03().Enabled = False
+					Else
+						.Active = 1
+						GetPanel03().Enabled = True
+					End If
+				End With
+				' Symbol legend entries follow the active state of the extra symbols, so they are
+				' reapplied before the redraw.
+				Call ApplyLegendSymbols()
+				Call StartBackgroundRedraw()
+			ElseIf Z = get_CheckedList7().Name Then
+				With _scatterPlot.Labs.Comments(e.Index + 1)
+					If e.NewValue = CheckState.Unchecked Then
+						.Active = 0
+						GetPanel02().Enabled = False
+					Else
+						.Active = 1
+						GetPanel02().Enabled = True
+					End If
+				End With
+				Call StartBackgroundRedraw()
+			End If
+
+		End Sub
+
+	End Class
+End Namespace

@@ -1,0 +1,61 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class DblDendroFrm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents labelNc97 As RenlevoControls.LabelNC
+    Friend WithEvents dropDownGradientLegendTitleLocation As RenlevoControls.ComboBoxNC
+    Friend WithEvents labelNc95 As RenlevoControls.LabelNC
+    Friend WithEvents dropDownGradientLegendTitleOrientation As RenlevoControls.ComboBoxNC
+    Friend WithEvents comboGradientLegendTitle As RenlevoControls.ComboBoxNC
+    Friend WithEvents btnGradientLegendTitleFont As RenlevoControls.ButtonNC
+    Friend WithEvents labelNc91 As RenlevoControls.LabelNC
+    Friend WithEvents spinGradientLegendWidth As RenlevoControls.SpinBoxNC
+    Friend WithEvents labelNc89 As RenlevoControls.LabelNC
+    Friend WithEvents labelNc81 As RenlevoControls.LabelNC
+    Friend WithEvents checkGradientLegendFrame As RenlevoControls.CheckBoxNC
+    Friend WithEvents dropDownGradientLegendLocation As RenlevoControls.ComboBoxNC
+    Friend WithEvents checkGradientLegendLabels As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkShowGradientLegend As RenlevoControls.CheckBoxNC
+    Friend WithEvents panelNc57 As RenlevoControls.PanelNC
+    Friend WithEvents panelNonClusteredVars As RenlevoControls.PanelNC
+    Friend WithEvents spinNonClusteredTransparencyVars As RenlevoControls.SpinBoxNC
+    Friend WithEvents labelNc82 As RenlevoControls.LabelNC
+    Friend WithEvents btnNonClusteredFillVars As RenlevoControls.SplitButton
+    Friend WithEvents headingUnderline16 As RenlevoControls.HeadingUnderline
+    Friend WithEvents checkNonClusteredFillVars As RenlevoControls.CheckBoxNC
+    Friend WithEvents panelDendroFillsVars As RenlevoControls.PanelNC
+    Friend WithEvents btnDendroFillsVars As RenlevoControls.ButtonNC
+    Friend WithEvents checkDendroFillVars As RenlevoControls.CheckBoxNC
+    Friend WithEvents panelNc54 As RenlevoControls.PanelNC
+    Friend WithEvents panelNonClusterLinesVars As RenlevoControls.PanelNC
+    Friend WithEvents btnNonClusterLinesVars As RenlevoControls.SplitButton
+    Friend WithEvents panelDendroLinesVars As RenlevoControls.PanelNC
+    Friend WithEvents btnDendroLinesVars As RenlevoControls.ButtonNC
+    Friend WithEvents checkNonClusterLinesVars As RenlevoControls.CheckBoxNC
+    Friend WithEvents headingUnderline13 As RenlevoControls.HeadingUnderline
+    Friend WithEvents checkDendroLinesVars As RenlevoControls.CheckBoxNC
+    Friend WithEvents btnTickNumberVars As RenlevoControls.ButtonNC
+    Friend WithEvents btnDecimalsTickLabelsVars As RenlevoControls.ButtonNC
+    Friend WithEvents comboLabelVarsHeatmap As RenlevoControls.ComboBoxNC
+    Friend WithEvents comboLabelVarsDendro As RenlevoControls.ComboBoxNC
+    Friend WithEvents panelNc106 As RenlevoControls.PanelNC
+    Friend WithEvents headingUnderline46 As RenlevoControls.HeadingUnderline
+    Friend WithEvents panelNc63 As RenlevoControls.PanelNC
+    Friend WithEvents btnLine2Hort As RenlevoControls.SplitButton
+    Friend WithEvents comboXGrid2 As RenlevoControls.ComboBoxNC
+    Friend WithEvents panelNc62 As RenlevoControls.PanelNC
+    Friend WithEvents btnLine1Hort As RenlevoControls.SplitButton
+    Friend WithEvents comboXGrid1 As RenlevoControls.ComboBoxNC
+    Friend WithEvents checkLine1Hort As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkMajorGridX As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkLine2Hort As RenlevoControls.CheckBoxNC
+    Friend WithEvents panelNc53 As RenlevoControls.PanelNC
+    Friend WithEvents btnGridMajorH As RenlevoControls.SplitButton
+    Friend WithEvents panelNc23 As RenlevoControls.PanelNC
+    Friend WithEvents panelNc65 As RenlevoControls.PanelNC
+    Friend WithEvents btnLine2Vert As RenlevoControls.SplitButton
+    Friend WithEvents comboYGrid2 As RenlevoControls.ComboBoxNC
+    Friend WithEvents headingUnderline19 As RenlevoControls.HeadingUnderline
+    Friend WithEvents panelNc64 As RenlevoControls.PanelNC
+End Class
+End Namespace

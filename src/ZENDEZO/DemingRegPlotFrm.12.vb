@@ -1,0 +1,313 @@
+Option Strict Off
+Option Explicit On
+
+Imports System.IO
+
+Namespace ZENDEZO
+Partial Public NotInheritable Class DemingRegPlotFrm
+	Inherits System.Windows.Forms.Form
+
+
+    Private Sub OnLegendPositionChanged(ByVal d As Object, ByVal e As System.EventArgs)
+
+        If _eventsEnabled = False Then Return
+
+        ' CheckedChanged fires for the button being cleared as well as the one being set, so only
+        ' the newly checked button updates the legend.
+        If CType(d, System.Windows.Forms.RadioButton).Checked = True Then
+
+            ' Buttons are matched by Name, so every radio button in this group needs a distinct
+            ' name.
+            Select Case CType(d, System.Windows.Forms.RadioButton).Name
+                Case GetRadioButton13().Name
+                    ' Inside and Position are read as a pair, so the same Position code stands for
+                    ' a different place when Inside is 1.
+                    Plot.Legend.Inside = 0
+                    Plot.Legend.Position = 0
+                Case GetRadioButton12().Name
+                    Plot.Legend.Inside = 0
+                    Plot.Legend.Position = 1
+                Case GetRadioButton11().Name
+                    Plot.Legend.Inside = 0
+                    Plot.Legend.Position = 2
+                Case GetRadioButton10().Name
+                    Plot.Legend.Inside = 0
+                    Plot.Legend.Position = 3
+                Case GetRadioButton9().Name
+                    Plot.Legend.Inside = 0
+                    Plot.Legend.Position = 4
+                Case GetRadioButton8().Name
+                    Plot.Legend.Inside = 0
+                    Plot.Legend.Position = 5
+                Case GetRadioButton4().Name
+                    Plot.Legend.Inside = 0
+                    Plot.Legend.Position = 6
+                Case GetRadioButton3().Name
+                    Plot.Legend.Inside = 0
+                    Plot.Legend.Position = 7
+
+                Case GetRadioButton2().Name
+                    Plot.Legend.Inside = 0
+                    Plot.Legend.Position = 8
+                Case GetRadioButton7().Name
+                    Plot.Legend.Inside = 0
+                    Plot.Legend.Position = 9
+                Case GetRadioButton6().Name
+                    Plot.Legend.Inside = 0
+                    Plot.Legend.Position = 10
+                Case GetRadioButton5().Name
+                    Plot.Legend.Inside = 0
+                    Plot.Legend.Position = 11
+                Case ReadRadioButton47().Name
+                    Plot.Legend.Inside = 0
+                    Plot.Legend.Position = 13
+                Case ReadRadioButton46().Name
+                    Plot.Legend.Inside = 0
+                    Plot.Legend.Position = 14
+                Case ReadRadioButton45().Name
+                    Plot.Legend.Inside = 0
+                    Plot.Legend.Position = 15
+                Case ReadRadioButton44().Name
+                    Plot.Legend.Inside = 0
+                    Plot.Legend.Position = 16
+
+                ' The inside codes are 0 to 5, 7, 12 and 10, not a running sequence. Copy each
+                ' pair exactly when adding or moving a button.
+                Case GetRadioButton1().Name
+                    Plot.Legend.Inside = 1
+                    Plot.Legend.Position = 0
+                Case GetRadioButton21().Name
+                    Plot.Legend.Inside = 1
+                    Plot.Legend.Position = 1
+                Case GetRadioButton20().Name
+                    Plot.Legend.Inside = 1
+                    Plot.Legend.Position = 2
+                Case GetRadioButton16().Name
+                    Plot.Legend.Inside = 1
+                    Plot.Legend.Position = 3
+                Case GetRadioButton15().Name
+                    Plot.Legend.Inside = 1
+                    Plot.Legend.Position = 4
+                Case GetRadioButton14().Name
+                    Plot.Legend.Inside = 1
+                    Plot.Legend.Position = 5
+                Case GetRadioButton19().Name
+                    Plot.Legend.Inside = 1
+                    Plot.Legend.Position = 7
+
+                Case GetRadioButton18().Name
+                    Plot.Legend.Inside = 1
+                    Plot.Legend.Position = 12
+                Case GetRadioButton17().Name
+                    Plot.Legend.Inside = 1
+                    Plot.Legend.Position = 10
+            End Select
+
+            DisplayCurrent()
+        End If
+    End Sub
+
+	Private Sub OnSettingComboChanged(ByVal d As Object, ByVal e As System.EventArgs)
+		Dim nI As Integer
+		Dim nIndex As Integer
+
+		If _eventsEnabled = False Then Return
+
+		' Most settings store the raw SelectedIndex, so the item order in each drop-down must
+		' match the codes the plot stores. Reordering list items changes saved meanings.
+		Select Case CType(d, System.Windows.Forms.ComboBox).Name
+			Case GetComboBoxNC3().Name
+				Plot.ConnFill.FillDirection = GetComboBoxNC3().SelectedIndex
+			Case get_ComboBox2().Name
+				Plot.DemingRegFill.FillDirection = get_ComboBox2().SelectedIndex
+
+            Case GetComboBoxNC5().Name
+                Plot.RegFill.FillDirection = GetComboBoxNC5().SelectedIndex
+            Case GetComboBoxNC2().Name
+                Plot.LoessFill.FillDirection = GetComboBoxNC2().SelectedIndex
+            Case GetComboBoxNC6().Name
+                Plot.MedSmoothFill.FillDirection = GetComboBoxNC6().SelectedIndex
+            Case GetComboBoxNC4().Name
+                Plot.PolyFill.FillDirection = GetComboBoxNC4().SelectedIndex
+            Case GetComboBoxNC8().Name
+                Plot.Line45FillDirection = GetComboBoxNC8().SelectedIndex
+            Case GetComboBoxNC7().Name
+                Plot.SplineFill.FillDirection = GetComboBoxNC7().SelectedIndex
+
+            Case GetMethodComboBox().Name
+                Plot.ConnLine.Option1 = GetMethodComboBox().SelectedIndex
+            Case GetComboBox55().Name
+                Plot.Legend.VLabColorSource = GetComboBox55().SelectedIndex
+            Case ReadComboBox27().Name
+                Plot.Legend.VLabWidthSource = ReadComboBox27().SelectedIndex
+                ' A width source of 0 disables the width panel, and any other source enables it.
+                If Plot.Legend.VLabWidthSource = 0 Then
+                    ReadPanel21().Enabled = False
+                Else
+                    ReadPanel21().Enabled = True
+                End If
+            Case GetComboBox6().Name
+                Plot.Legend.SLabColorSource = GetComboBox6().SelectedIndex
+            Case GetComboBox9().Name
+                Plot.Legend.ActiveOnlyIfMultiGroups = GetComboBox9().SelectedIndex
+            Case GetLegendComboBox6().Name
+                ' The list's SelectedIndex is zero-based, and one is added before looking up
+                ' GroupIndexes. For example, the third item (index 2) reads GroupIndexes(3). With
+                ' nothing selected, GroupIndexes(0) is read.
+                nIndex = GetCheckedListBox01().SelectedIndex + 1
+                nI = GroupIndexes(nIndex)
+                With Plot.Legend.TLab(nI)
+                    .ShowSymbols = GetLegendComboBox6().SelectedIndex
+                End With
+            Case GetLegendComboBox7().Name
+                nIndex = GetCheckedListBox01().SelectedIndex + 1
+                nI = GroupIndexes(nIndex)
+                With Plot.Legend.TLab(nI)
+                    .LabelOrder = GetLegendComboBox7().SelectedIndex
+                End With
+            Case GetComboBoxNc9().Name
+                Plot.Legend.EntryDirection = GetComboBoxNc9().SelectedIndex
+            Case GetLegendComboBox8().Name
+                Plot.Legend.NumColumns = GetLegendComboBox8().SelectedIndex
+
+            Case GetComboBox32().Name
+                Plot.Legend.TLabColorSource = GetComboBox32().SelectedIndex
+            Case GetComboBox22().Name
+                Plot.Legend.TLabWidthSource = GetComboBox22().SelectedIndex
+                If Plot.Legend.TLabWidthSource = 0 Then
+                    GetPanel52().Enabled = False
+                Else
+                    GetPanel52().Enabled = True
+                End If
+
+            Case GetComboBox1().Name
+                Plot.Legend.GLabColorSource = GetComboBox1().SelectedIndex
+            Case GetLegendComboBox2().Name
+                Plot.Legend.GLabUseActualSymSize = GetLegendComboBox2().SelectedIndex
+            Case GetLegendComboBox3().Name
+                Plot.Legend.GLabSymDisplayType = GetLegendComboBox3().SelectedIndex
+            Case GetLegendComboBox5().Name
+                Plot.Legend.SLabUseActualSymSize = GetLegendComboBox5().SelectedIndex
+            Case GetLegendComboBox4().Name
+                Plot.Legend.SLabDisplayAsSquares = GetLegendComboBox4().SelectedIndex
+            Case GetComboBoxNc1().Name
+                Plot.Legend.VertSpacingType = GetComboBoxNc1().SelectedIndex
+
+
+            Case ComboBox2().Name
+                ' The log base and format are kept the same on axes 2 and 3. Setting axis 2 alone
+                ' would leave its partner on the old value.
+                With Plot.Axis(2)
+                    .LogBaseId = ComboBox2().SelectedIndex
+                    Plot.Axis(3).LogBaseId = Plot.Axis(2).LogBaseId
+                End With
+            Case ComboBox3().Name
+                With Plot.Axis(2)
+                    .LogFormat = ComboBox3().SelectedIndex
+                    Plot.Axis(3).LogFormat = Plot.Axis(2).LogFormat
+                End With
+
+
+            Case ComboBox1().Name
+                ApplyAxisScale(0)
+            Case GetComboBox08().Name
+                ' Axes 0 and 1 share a log base and format in the same way as axes 2 and 3.
+                With Plot.Axis(0)
+                    .LogBaseId = GetComboBox08().SelectedIndex
+                    Plot.Axis(1).LogBaseId = Plot.Axis(0).LogBaseId
+                End With
+
+
+            Case GetComboBox09().Name
+                With Plot.Axis(0)
+                    .LogFormat = GetComboBox09().SelectedIndex
+                    Plot.Axis(1).LogFormat = Plot.Axis(0).LogFormat
+                End With
+
+            Case GetComboBox05().Name
+                ApplyAxisScale(1)
+            Case get_ComboBox1().Name
+                Plot.DataLabelPosition = get_ComboBox1().SelectedIndex
+		End Select
+
+		' This runs after every handled change, and also for a combo whose name matches no case.
+		DisplayCurrent()
+
+	End Sub
+
+	Private Sub OnRedrawClick(ByVal d As Object, ByVal e As System.EventArgs)
+
+		' Pending window messages are processed before the wait cursor is shown and the defaults
+		' are rebuilt.
+		System.Windows.Forms.Application.DoEvents()
+		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+        ' Defaults are applied before the labels are converted, so the input's labels replace the
+        ' default labels rather than the other way round.
+        Plot.ApplyDefaults((_plotInput.SPL.PlotSubType), _plotInput.SPL.Agr)
+        Reporting.AxisHelper.VBLabelsToTXLabels(Plot.Axis, _plotInput.SPL.Labels)
+        ApplyPlotSubTypeLayout()
+        ' _loadingDepth is 1 only while the controls are refilled. It is back at 0 before the plot
+        ' is redrawn.
+        _loadingDepth = 1
+        InitializeControls()
+        _loadingDepth = 0
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+        DisplayCurrent()
+
+	End Sub
+
+
+	Private Sub OnOpenDataClick(ByVal d As Object, ByVal e As System.EventArgs)
+		Dim FD As New OpenFileDialog
+		Dim sr As StreamReader
+		Dim s As String
+
+		With FD
+			' Subtypes 33 and 32 get their own filter. 33 and 32 share one title, and every other
+			' subtype uses a general filter and title.
+			If _plotInput.SPL.PlotSubType = 33 Then
+				.Filter = Reporting.StringTable.ReadString(158168)
+				.Title = Reporting.StringTable.ReadString(158265)
+			ElseIf _plotInput.SPL.PlotSubType = 32 Then
+				.Filter = Reporting.StringTable.ReadString(158364)
+				.Title = Reporting.StringTable.ReadString(158265)
+			Else
+				.Filter = Reporting.StringTable.ReadString(158461)
+				.Title = Reporting.StringTable.ReadString(158542)
+			End If
+
+
+			.InitialDirectory = Reporting.GlobalSettings.CategoryNameFormat
+
+			If .ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+
+				' The chosen folder is stored so the next open dialog starts there. If the dialog
+				' is cancelled, the plot and the folder are left unchanged.
+				Reporting.GlobalSettings.CategoryNameFormat = Reporting.PathHelper.GetDirectory(.FileName)
+
+
+				sr = New StreamReader(.FileName)
+				s = sr.ReadToEnd()
+
+				' The input's subtype is assigned first, so ParseSettings runs with it already set
+				' on the plot.
+				Plot.PlotSubType = _plotInput.SPL.PlotSubType
+				Plot.ParseSettings(Reporting.FormatTextConverter.Convert(s))
+
+				' The controls are refilled from the parsed settings, with the same loading marker
+				' used by the redraw handler.
+				_loadingDepth = 1
+				Call InitializeControls()
+				_loadingDepth = 0
+
+				DisplayCurrent()
+
+				sr.Close()
+			End If
+		End With
+
+	End Sub
+
+
+End Class
+End Namespace

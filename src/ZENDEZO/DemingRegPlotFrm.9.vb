@@ -1,0 +1,235 @@
+Imports Reporting.LegendStructures
+Imports Reporting.PlotTypes
+Imports Reporting.PlotFormFactory
+
+Namespace ZENDEZO
+Partial Public NotInheritable Class DemingRegPlotFrm
+	Inherits System.Windows.Forms.Form
+
+	''' <summary>
+	''' Text changes are dropped while _eventsEnabled is False, so filling the boxes from code
+	''' writes nothing back into Plot and does not redraw.
+	''' </summary>
+	Private Sub OnComboTextChanged(d As Object, e As EventArgs)
+		If _eventsEnabled Then
+			' Dispatch is by control Name, so every combo box wired to this handler needs a
+			' distinct Name.
+			Dim CtrlName As String = CType(d, ComboBox).Name
+			If CtrlName = GetComboBox44().Name Then
+				' Edits the title label picked in CheckedListBox01. List positions are zero-based
+				' and GroupIndexes is read from 1, so with no selection (SelectedIndex -1) this
+				' reads GroupIndexes(0).
+				Plot.Legend.TLab(GroupIndexes(GetCheckedListBox01().SelectedIndex + 1)).TxT.Text = GetComboBox44().Text
+			ElseIf CtrlName = GetComboBox01().Name Then
+				Plot.Axis(0).Label.Text = GetComboBox01().Text
+			ElseIf CtrlName = GroupComboBox().Name Then
+				Plot.Axis(1).Label.Text = GroupComboBox().Text
+			ElseIf CtrlName = GetComboBox02().Name Then
+				Plot.Axis(2).Label.Text = GetComboBox02().Text
+			ElseIf CtrlName = MethodComboBox().Name Then
+				Plot.Axis(3).Label.Text = MethodComboBox().Text
+			ElseIf CtrlName = get_ComboBoxSlot09().Name Then
+				Plot.Labs.Title1(2).Text = get_ComboBoxSlot09().Text
+			ElseIf CtrlName = get_ComboBoxSlot08().Name Then
+				Plot.Labs.Title2(2).Text = get_ComboBoxSlot08().Text
+			ElseIf CtrlName = get_ComboBoxSlot07().Name Then
+				Plot.Labs.Title1(3).Text = get_ComboBoxSlot07().Text
+			ElseIf CtrlName = get_ComboBoxSlot06().Name Then
+				Plot.Labs.Title2(3).Text = get_ComboBoxSlot06().Text
+			ElseIf CtrlName = GetComboBox5().Name Then
+				Plot.Labs.Title1(0).Text = GetComboBox5().Text
+			ElseIf CtrlName = GetComboBox4().Name Then
+				Plot.Labs.Title2(0).Text = GetComboBox4().Text
+			ElseIf CtrlName = GetComboBox3().Name Then
+				Plot.Labs.Title1(1).Text = GetComboBox3().Text
+			ElseIf CtrlName = GetComboBox2().Name Then
+				Plot.Labs.Title2(1).Text = GetComboBox2().Text
+			ElseIf CtrlName = get_ComboBoxSlot05().Name Then
+				Plot.Legend.Label.Text = get_ComboBoxSlot05().Text
+			ElseIf CtrlName = GetComboBox012().Name Then
+				Plot.Legend.Label2.Text = GetComboBox012().Text
+			ElseIf CtrlName = GetComboBox40().Name Then
+				' Axes 0 and 1 share their reference values, so each edit to axis 0 is copied to
+				' axis 1.
+				Plot.Axis(0).Ref.MaxHold = GetComboBox40().Text
+				Plot.Axis(1).Ref.MaxHold = Plot.Axis(0).Ref.MaxHold
+			ElseIf CtrlName = GetComboBox41().Name Then
+				Plot.Axis(0).Ref.MinHold = GetComboBox41().Text
+				Plot.Axis(1).Ref.MinHold = Plot.Axis(0).Ref.MinHold
+			ElseIf CtrlName = GetComboBox38().Name Then
+				' Axes 3 and 2 are paired the same way, with axis 3 as the source.
+				Plot.Axis(3).Ref.MaxHold = GetComboBox38().Text
+				Plot.Axis(2).Ref.MaxHold = Plot.Axis(3).Ref.MaxHold
+			ElseIf CtrlName = GetComboBox39().Name Then
+				Plot.Axis(3).Ref.MinHold = GetComboBox39().Text
+				Plot.Axis(2).Ref.MinHold = Plot.Axis(3).Ref.MinHold
+			ElseIf CtrlName = GetComboBox442().Name Then
+				Plot.Axis(0).Ref.MaxLineStr = GetComboBox442().Text
+				Plot.Axis(1).Ref.MaxLineStr = Plot.Axis(0).Ref.MaxLineStr
+			ElseIf CtrlName = GetComboBox45().Name Then
+				Plot.Axis(0).Ref.MinLineStr = GetComboBox45().Text
+				Plot.Axis(1).Ref.MinLineStr = Plot.Axis(0).Ref.MinLineStr
+			ElseIf CtrlName = GetComboBox42().Name Then
+				Plot.Axis(3).Ref.MaxLineStr = GetComboBox42().Text
+				Plot.Axis(2).Ref.MaxLineStr = Plot.Axis(3).Ref.MaxLineStr
+			ElseIf CtrlName = GetComboBox43().Name Then
+				Plot.Axis(3).Ref.MinLineStr = GetComboBox43().Text
+				Plot.Axis(2).Ref.MinLineStr = Plot.Axis(3).Ref.MinLineStr
+			ElseIf CtrlName = GetComboBox49().Name Then
+				Plot.Axis(3).CrossesAxis = GetComboBox49().Text
+			ElseIf CtrlName = GetComboBox48().Name Then
+				Plot.Axis(2).CrossesAxis = GetComboBox48().Text
+			ElseIf CtrlName = GetComboBox46().Name Then
+				Plot.Axis(0).CrossesAxis = GetComboBox46().Text
+			ElseIf CtrlName = GetComboBox47().Name Then
+				Plot.Axis(1).CrossesAxis = GetComboBox47().Text
+			ElseIf CtrlName = GetComboBox33().Name Then
+				' A flag of 1 records that the user has edited an exclusion bound.
+				_exRangeChanged = 1
+				Plot.DataLimits.XMin = GetComboBox33().Text
+			ElseIf CtrlName = GetComboBox12().Name Then
+				_exRangeChanged = 1
+				Plot.DataLimits.XMax = GetComboBox12().Text
+			ElseIf CtrlName = GetComboBox7().Name Then
+				_exRangeChanged = 1
+				Plot.DataLimits.YMin = GetComboBox7().Text
+			ElseIf CtrlName = GetComboBox54().Name Then
+				_exRangeChanged = 1
+				Plot.DataLimits.YMax = GetComboBox54().Text
+			ElseIf CtrlName = GetComboBox53().Name Then
+				Plot.GridLine1(0).Txt = GetComboBox53().Text
+				' BuildExtraLines always gets all four grid-line entries, not just the edited one.
+				' ReOrderAddLine runs only after that rebuild.
+				BuildExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), Plot.GridLine2(0), Plot.GridLine1(1), Plot.GridLine2(1))
+				ReOrderAddLine()
+			ElseIf CtrlName = GetComboBox50().Name Then
+				Plot.GridLine2(0).Txt = GetComboBox50().Text
+				BuildExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), Plot.GridLine2(0), Plot.GridLine1(1), Plot.GridLine2(1))
+				ReOrderAddLine()
+			ElseIf CtrlName = GetComboBox52().Name Then
+				Plot.GridLine1(1).Txt = GetComboBox52().Text
+				BuildExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), Plot.GridLine2(0), Plot.GridLine1(1), Plot.GridLine2(1))
+				ReOrderAddLine()
+			ElseIf CtrlName = GetComboBox51().Name Then
+				Plot.GridLine2(1).Txt = GetComboBox51().Text
+				BuildExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), Plot.GridLine2(0), Plot.GridLine1(1), Plot.GridLine2(1))
+				ReOrderAddLine()
+			End If
+			' Any name reaching this handler redraws the report, even one matching no branch.
+			OutputReportCmd()
+		End If
+	End Sub
+
+	''' <summary>
+	''' ItemCheck is raised before the check state changes, so e.NewValue, not the control's current
+	''' state, decides show or hide.
+	''' </summary>
+	Private Sub OnLegendItemCheck(d As Object, e As System.Windows.Forms.ItemCheckEventArgs)
+		Dim CtrlName As String = CType(d, CheckedListBox).Name
+		If CtrlName = GetCheckedListBox04().Name Then
+			With Plot
+				Dim GLabs() As LegendGroupType = .Legend.GLab
+				' GroupOrder maps a list position, from 1, to the GLab entry shown there.
+				Dim indx As Integer = .Legend.GroupOrder(e.Index + 1)
+				If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
+					' Show is kept as 0 or 1. The matching option panel is enabled only while the
+					' item is ticked.
+					GLabs(indx).Show = 0
+					GetPanel16().Enabled = False
+				Else
+					GLabs(indx).Show = 1
+					GetPanel16().Enabled = True
+				End If
+			End With
+			OutputReportCmd()
+		ElseIf CtrlName = GetCheckedListBox01().Name Then
+			Dim Ta As Integer = GroupIndexes(e.Index + 1)
+			' Positions mapping outside 1 to NumTLab change nothing and do not redraw.
+			If Ta <= Plot.Legend.NumTLab And Ta > 0 Then
+				With Plot
+					Dim TLabs() As LegendGroupType = .Legend.TLab
+					If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
+						TLabs(Ta).Show = 0
+						GetPanel154().Enabled = False
+						GetPanel072().Enabled = False
+					Else
+						TLabs(Ta).Show = 1
+						GetPanel154().Enabled = True
+						GetPanel072().Enabled = True
+					End If
+				End With
+				OutputReportCmd()
+			End If
+		ElseIf CtrlName = GetCheckedListBox03().Name Then
+			Dim vr As Integer = _indexArrayC(e.Index + 1)
+			' As above, only a VLab index from 1 to NumVLab is applied.
+			If vr <= Plot.Legend.NumVLab And vr > 0 Then
+				With Plot
+					Dim VLabs() As LegendGroupType = .Legend.VLab
+					If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
+						VLabs(vr).Show = 0
+						ReadPanel05().Enabled = False
+					Else
+						VLabs(vr).Show = 1
+						ReadPanel05().Enabled = True
+					End If
+				End With
+				OutputReportCmd()
+			End If
+		ElseIf CtrlName = GetCheckedListBox02().Name Then
+			Dim sl As Integer = _indexArrayB(e.Index + 1)
+			If sl <= Plot.Legend.NumSLab And sl > 0 Then
+				With Plot
+					Dim SLabs() As LegendGroupType = .Legend.SLab
+					If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
+						SLabs(sl).Show = 0
+						ReadPanel30().Enabled = False
+					Else
+						SLabs(sl).Show = 1
+						ReadPanel30().Enabled = True
+					End If
+				End With
+				OutputReportCmd()
+			End If
+		ElseIf CtrlName = GetCheckedListBox05().Name Then
+			Dim ALines() As ActiveLineStructure = Plot.Line
+			If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
+				' Extra lines are indexed from 1, one per list position, with no bounds check.
+				ALines(e.Index + 1).Active = 0
+				GetPanel8().Enabled = False
+			Else
+				ALines(e.Index + 1).Active = 1
+				GetPanel8().Enabled = True
+			End If
+			' The vertical label list is rebuilt after a line is switched on or off.
+			PopulateVLabelList(Plot.NumLines - 1)
+			OutputReportCmd()
+		ElseIf CtrlName = GetCheckedListBox06().Name Then
+			Dim SymRefs() As SymbolRefStructure = Plot.ExtraSymbols.Ref
+			If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
+				SymRefs(e.Index + 1).Active = 0
+				GetPanel42().Enabled = False
+			Else
+				SymRefs(e.Index + 1).Active = 1
+				GetPanel42().Enabled = True
+			End If
+			' SetSymbolDp runs after each symbol toggle, before the redraw.
+			SetSymbolDp()
+			OutputReportCmd()
+		ElseIf CtrlName = GetCheckedListBox07().Name Then
+			Dim Comments() As TextLineStructure = Plot.Labs.Comments
+			If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
+				Comments(e.Index + 1).Active = 0
+				GetPanel33().Enabled = False
+			Else
+				Comments(e.Index + 1).Active = 1
+				GetPanel33().Enabled = True
+			End If
+			OutputReportCmd()
+		End If
+
+	End Sub
+
+End Class
+
+End Namespace

@@ -1,0 +1,61 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class DendroFrm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents panelNC44 As RenlevoControls.PanelNC
+    Friend WithEvents panelNC42 As RenlevoControls.PanelNC
+    Friend WithEvents panelNC47 As RenlevoControls.PanelNC
+    Friend WithEvents panelNC46 As RenlevoControls.PanelNC
+    Friend WithEvents panelNC51 As RenlevoControls.PanelNC
+    Friend WithEvents panelNC49 As RenlevoControls.PanelNC
+    Friend WithEvents panelNC53 As RenlevoControls.PanelNC
+    Friend WithEvents panelNC61 As RenlevoControls.PanelNC
+    Friend WithEvents panelNC62 As RenlevoControls.PanelNC
+    Friend WithEvents panelNC65 As RenlevoControls.PanelNC
+    Friend WithEvents panelNC64 As RenlevoControls.PanelNC
+    Friend WithEvents panelNC63 As RenlevoControls.PanelNC
+    Friend WithEvents tabButton_15 As RenlevoControls.ButtonOrange
+    Friend WithEvents tabButton_14 As RenlevoControls.ButtonOrange
+    Friend WithEvents tabButton_13 As RenlevoControls.ButtonOrange
+    Friend WithEvents tabPage_13 As TabPage
+    Friend WithEvents tabPage_14 As TabPage
+    Friend WithEvents tabPage_15 As TabPage
+    Friend WithEvents tabPanel_13 As RenlevoControls.PanelLabelTop
+    Friend WithEvents tabPanel_14 As RenlevoControls.PanelLabelTop
+    Friend WithEvents tabPanel_15 As RenlevoControls.PanelLabelTop
+    Friend WithEvents panelNC2 As RenlevoControls.PanelNC
+    Friend WithEvents headingUnderline5 As RenlevoControls.HeadingUnderline
+    Friend WithEvents panelNC3 As RenlevoControls.PanelNC
+    Friend WithEvents headingUnderline15 As RenlevoControls.HeadingUnderline
+    Friend WithEvents panelNC23 As RenlevoControls.PanelNC
+    Friend WithEvents headingUnderline19 As RenlevoControls.HeadingUnderline
+    Friend WithEvents panelNC48 As RenlevoControls.PanelNC
+    Friend WithEvents headingUnderline22 As RenlevoControls.HeadingUnderline
+    Friend WithEvents panelNC69 As RenlevoControls.PanelNC
+    Friend WithEvents headingUnderline26 As RenlevoControls.HeadingUnderline
+    Friend WithEvents panelNC74 As RenlevoControls.PanelNC
+    Friend WithEvents headingUnderline29 As RenlevoControls.HeadingUnderline
+    Friend WithEvents panelNC5 As RenlevoControls.PanelNC
+    Friend WithEvents headingUnderline36 As RenlevoControls.HeadingUnderline
+    Friend WithEvents panelNC77 As RenlevoControls.PanelNC
+    Friend WithEvents headingUnderline37 As RenlevoControls.HeadingUnderline
+    Friend WithEvents tabButton_16 As RenlevoControls.ButtonOrange
+    Friend WithEvents tabPage_16 As TabPage
+    Friend WithEvents tabPanel_16 As RenlevoControls.PanelLabelTop
+    Friend WithEvents labelNC10 As RenlevoControls.LabelNC
+    Friend WithEvents panelNC106 As RenlevoControls.PanelNC
+    Friend WithEvents headingUnderline46 As RenlevoControls.HeadingUnderline
+    Friend WithEvents labelNC11 As RenlevoControls.LabelNC
+    Friend WithEvents labelNC16 As RenlevoControls.LabelNC
+    Friend WithEvents headingUnderline42 As RenlevoControls.HeadingUnderline
+    Friend WithEvents spin_IntTransparency As RenlevoControls.SpinBoxNC
+    Friend WithEvents spin_BGTransparency As RenlevoControls.SpinBoxNC
+    Friend WithEvents label20 As RenlevoControls.LabelNC
+    Friend WithEvents headingUnderline44 As RenlevoControls.HeadingUnderline
+    Friend WithEvents label162 As RenlevoControls.LabelNC
+    Friend WithEvents label163 As RenlevoControls.LabelNC
+    Friend WithEvents headingUnderline43 As RenlevoControls.HeadingUnderline
+    Friend WithEvents check_LegendFrame As RenlevoControls.CheckBoxNC
+    Friend WithEvents panelNC107 As RenlevoControls.PanelNC
+End Class
+End Namespace

@@ -1,0 +1,269 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class DendroFrm
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Shared ValueChanged handler for every spin box on the form. It picks the target setting by
+    ''' the sender's Name, so each spin box needs a unique Name. A duplicate would always hit the
+    ''' first matching Case. Nothing is written or redrawn until _isInitialized is set, so values
+    ''' loaded into the boxes during setup never reach _dendro.
+    ''' </summary>
+    Private Sub OnSpinBoxValueChanged(sender As Object, e As EventArgs)
+
+        If _isInitialized Then
+            Dim regNameCombo As String, LayType As Integer, SN As Integer, GN As Integer
+            ' The cast throws InvalidCastException if this handler is attached to anything other
+            ' than a SpinBoxNC.
+            regNameCombo = CType(sender, RenlevoControls.SpinBoxNC).Name
+
+            Select Case regNameCombo
+                Case GetSpinBox1().Name
+                    ' The list's zero-based SelectedIndex is shifted by one into Comments. With no
+                    ' selection (-1) the index becomes 0. LayType is read first because rotation
+                    ' and both shifts are stored per layout type of that comment.
+                    LayType = _dendro.Labs.Comments(CheckedListSixth().SelectedIndex + 1).LayType
+                    _dendro.Labs.Comments(CheckedListSixth().SelectedIndex + 1).Rotation(LayType) = GetSpinBox1().Value
+
+                Case GetSpinBox2().Name
+                    LayType = _dendro.Labs.Comments(CheckedListSixth().SelectedIndex + 1).LayType
+                    _dendro.Labs.Comments(CheckedListSixth().SelectedIndex + 1).ShiftV(LayType) = GetSpinBox2().Value
+
+                Case GetSpinBox3().Name
+                    LayType = _dendro.Labs.Comments(CheckedListSixth().SelectedIndex + 1).LayType
+                    _dendro.Labs.Comments(CheckedListSixth().SelectedIndex + 1).ShiftH(LayType) = GetSpinBox3().Value
+
+
+                Case GetMaxValueSpinBox().Name
+                    _dendro.PlotData.DataWidth = GetMaxValueSpinBox().Value
+                Case GetStepSpinBox().Name
+                    _dendro.PlotData.DataHeight = GetStepSpinBox().Value
+
+                Case GetSpinBoxControl8().Name
+                    ' MarginInside, Margin and PlotData.Margin are four-slot arrays indexed 0 to
+                    ' 3.
+                    _dendro.Legend.MarginInside(CInt(0)) = GetSpinBoxControl8().Value
+                Case GetSpinBoxControl7().Name
+                    _dendro.Legend.MarginInside(CInt(1)) = GetSpinBoxControl7().Value
+                Case GetSpinBoxControl6().Name
+                    _dendro.Legend.MarginInside(CInt(2)) = GetSpinBoxControl6().Value
+                Case GetSpinBoxControl5().Name
+                    _dendro.Legend.MarginInside(CInt(3)) = GetSpinBoxControl5().Value
+
+                Case GetSpinBoxControl4().Name
+                    _dendro.Legend.MarginInsideBetweenColumns = GetSpinBoxControl4().Value
+
+                Case SpinBoxFourth().Name
+                    _dendro.Legend.MarginBetweenRowSections = SpinBoxFourth().Value
+
+                Case GetSpinBoxControl11().Name
+                    _dendro.Legend.MarginInsideBetweenSymText = GetSpinBoxControl11().Value
+
+                Case GetLeafSpacingSpinBox().Name
+                    _dendro.Legend.Margin(CInt(0)) = GetLeafSpacingSpinBox().Value
+                Case GetSpinBoxControl1().Name
+                    _dendro.Legend.Margin(CInt(1)) = GetSpinBoxControl1().Value
+                Case GetSpinBoxControl2().Name
+                    _dendro.Legend.Margin(CInt(2)) = GetSpinBoxControl2().Value
+                Case GetSpinBoxControl3().Name
+                    _dendro.Legend.Margin(CInt(3)) = GetSpinBoxControl3().Value
+
+                Case GetSpinBoxFive().Name
+                    _dendro.Legend.SpacingAfter = GetSpinBoxFive().Value
+                Case GetSpinBoxSix().Name
+                    _dendro.Legend.SpacingBefore = GetSpinBoxSix().Value
+
+                Case GetMinValueSpinBox().Name
+                    _dendro.Legend.ShiftV = GetMinValueSpinBox().Value
+                Case GetScaleSpinBox().Name
+                    _dendro.Legend.ShiftH = GetScaleSpinBox().Value
+
+                Case GetSpinBoxControl10().Name
+                    _dendro.Legend.SLab(CInt(0)).SymbolSize = GetSpinBoxControl10().Value
+                Case GetSpinBoxControl9().Name
+                    ' The list position is mapped through _dendroOrderC before indexing SLab. For
+                    ' example, selected row 2 uses SLab(_dendroOrderC(3)). Slot 0 is written only
+                    ' by GetSpinBoxControl10.
+                    _dendro.Legend.SLab(_dendroOrderC(CheckedListFirst().SelectedIndex + 1)).SymbolSize = GetSpinBoxControl9().Value
+                Case GetSpinBox4().Name
+                    _dendro.Legend.GLab(CInt(0)).SymbolSize = GetSpinBox4().Value
+                Case GetSpinBoxB().Name
+                    ' Group rows go through Legend.GroupOrder. GLab(0) is set separately by
+                    ' GetSpinBox4.
+                    SN = _dendro.Legend.GroupOrder(CheckedListThird().SelectedIndex + 1)
+                    _dendro.Legend.GLab(SN).SymbolSize = GetSpinBoxB().Value
+                Case SpinBoxFirst().Name
+                    GN = _dendro.Legend.GroupOrder(CheckedListThird().SelectedIndex + 1)
+                    _dendro.Legend.GLab(GN).VerticalSpace = SpinBoxFirst().Value
+
+                Case SpinBoxSecond().Name
+                    ' VLab rows are mapped through _vLabIndexes. VLab(0) width and length have
+                    ' their own boxes, GetSpinBoxThree and GetSpinBoxFour.
+                    _dendro.Legend.VLab(_vLabIndexes(CheckedListSecond().SelectedIndex + 1)).VerticalSpace = SpinBoxSecond().Value
+
+                Case SpinBoxThird().Name
+
+                    _dendro.Legend.SLab(_dendroOrderC(CheckedListFirst().SelectedIndex + 1)).VerticalSpace = SpinBoxThird().Value
+
+                Case GetSpinBoxThree().Name
+                    _dendro.Legend.VLab(CInt(0)).Width = GetSpinBoxThree().Value
+
+                Case GetSpinBoxTwo().Name
+                    _dendro.Legend.VLab(_vLabIndexes(CheckedListSecond().SelectedIndex + 1)).Width = GetSpinBoxTwo().Value
+
+                Case GetSpinBoxFour().Name
+                    _dendro.Legend.VLab(CInt(0)).Length = GetSpinBoxFour().Value
+
+                Case GetSpinBoxOne().Name
+                    _dendro.Legend.VLab(_vLabIndexes(CheckedListSecond().SelectedIndex + 1)).Length = GetSpinBoxOne().Value
+
+                Case GetNcSpinBox01().Name
+                    ' The box numbers do not follow the slot order: 04 sets 0, 03 sets 1, 01 sets
+                    ' 2, 02 sets 3.
+                    _dendro.PlotData.Margin(CInt(2)) = GetNcSpinBox01().Value
+
+                Case GetNcSpinBox02().Name
+                    _dendro.PlotData.Margin(CInt(3)) = GetNcSpinBox02().Value
+
+                Case GetNcSpinBox04().Name
+                    _dendro.PlotData.Margin(CInt(0)) = GetNcSpinBox04().Value
+
+                Case GetNcSpinBox03().Name
+                    _dendro.PlotData.Margin(CInt(1)) = GetNcSpinBox03().Value
+
+                Case GetCountSpinBox().Name
+                    _dendro.Dendro.NonClusterTransparency = GetCountSpinBox().Value
+
+                Case GetSpinBoxNC03().Name
+                    _dendro.PlotData.BackgroundTransparency = GetSpinBoxNC03().Value
+                Case GetSpinBoxNC01().Name
+                    _dendro.PlotData.InteriorTransparency = GetSpinBoxNC01().Value
+
+                Case GetDepthSpinBox().Name
+                    _dendro.Legend.Transparency = GetDepthSpinBox().Value
+
+                ' get_DepthSpinBox is a different control from GetDepthSpinBox above. Only the two
+                ' Extents changes set _dendroLevel to 1; every other change leaves it unchanged.
+                Case get_DepthSpinBox().Name
+                    _dendroLevel = 1
+                    _dendro.Extents.Cutoff = get_DepthSpinBox().Value
+
+                Case GetFontSizeSpinBox().Name
+                    _dendroLevel = 1
+                    _dendro.Extents.NumRows = GetFontSizeSpinBox().Value
+
+                ' Unmatched names change nothing but still fall through to the redraw.
+                Case Else
+
+            End Select
+            ' Every change triggers a full redraw, including a change to a box with no matching
+            ' Case.
+            Replot_Dendro()
+
+        End If
+
+
+    End Sub
+
+    ''' <summary>
+    ''' Shared CheckedChanged handler for the legend position radio buttons. It maps each button to
+    ''' an Inside flag and a Position code.
+    ''' </summary>
+    Private Sub OnLegendPositionChecked(sender As Object, e As EventArgs)
+
+        If _isInitialized Then
+            ' CheckedChanged fires on both the button being cleared and the one being set. Acting
+            ' only on the checked one stops the cleared button from overwriting the new position,
+            ' and gives one redraw per selection.
+            If CType(sender, RadioButton).Checked Then
+
+
+                Dim regNameRB As String = CType(sender, RadioButton).Name
+                Select Case regNameRB
+                    ' Outside buttons (Inside = 0) use positions 0 to 11 and 13 to 16, with no 12.
+                    ' Inside buttons (Inside = 1) use 0 to 5, 7, 10 and 12. Button letters do not
+                    ' follow the position order.
+                    Case GetRadioButtonM().Name
+                        _dendro.Legend.Inside = 0
+                        _dendro.Legend.Position = 0
+                    Case GetRadioButtonL().Name
+                        _dendro.Legend.Inside = 0
+                        _dendro.Legend.Position = 1
+                    Case GetRadioButtonK().Name
+                        _dendro.Legend.Inside = 0
+                        _dendro.Legend.Position = 2
+                    Case GetRadioButtonJ().Name
+                        _dendro.Legend.Inside = 0
+                        _dendro.Legend.Position = 3
+                    Case GetRadioButtonI().Name
+                        _dendro.Legend.Inside = 0
+                        _dendro.Legend.Position = 4
+                    Case GetRadioButtonH().Name
+                        _dendro.Legend.Inside = 0
+                        _dendro.Legend.Position = 5
+                    Case GetRadioButtonD().Name
+                        _dendro.Legend.Inside = 0
+                        _dendro.Legend.Position = 6
+                    Case GetRadioButtonC().Name
+                        _dendro.Legend.Inside = 0
+                        _dendro.Legend.Position = 7
+                    Case GetRadioButtonB().Name
+                        _dendro.Legend.Inside = 0
+                        _dendro.Legend.Position = 8
+                    Case GetRadioButtonG().Name
+                        _dendro.Legend.Inside = 0
+                        _dendro.Legend.Position = 9
+                    Case GetRadioButtonF().Name
+                        _dendro.Legend.Inside = 0
+                        _dendro.Legend.Position = 10
+                    Case GetRadioButtonE().Name
+                        _dendro.Legend.Inside = 0
+                        _dendro.Legend.Position = 11
+                    Case GetRadioButtonFour().Name
+                        _dendro.Legend.Inside = 0
+                        _dendro.Legend.Position = 13
+                    Case GetRadioButtonThree().Name
+                        _dendro.Legend.Inside = 0
+                        _dendro.Legend.Position = 14
+                    Case GetRadioButtonTwo().Name
+                        _dendro.Legend.Inside = 0
+                        _dendro.Legend.Position = 15
+                    Case GetRadioButtonOne().Name
+                        _dendro.Legend.Inside = 0
+                        _dendro.Legend.Position = 16
+                    Case GetRadioButtonA().Name
+                        _dendro.Legend.Inside = 1
+                        _dendro.Legend.Position = 0
+                    Case GetRadioButtonU().Name
+                        _dendro.Legend.Inside = 1
+                        _dendro.Legend.Position = 1
+                    Case GetRadioButtonT().Name
+                        _dendro.Legend.Inside = 1
+                        _dendro.Legend.Position = 2
+                    Case GetRadioButtonP().Name
+                        _dendro.Legend.Inside = 1
+                        _dendro.Legend.Position = 3
+                    Case GetRadioButtonO().Name
+                        _dendro.Legend.Inside = 1
+                        _dendro.Legend.Position = 4
+                    Case GetRadioButtonN().Name
+                        _dendro.Legend.Inside = 1
+                        _dendro.Legend.Position = 5
+                    Case GetRadioButtonS().Name
+                        _dendro.Legend.Inside = 1
+                        _dendro.Legend.Position = 7
+                    Case GetRadioButtonR().Name
+                        _dendro.Legend.Inside = 1
+                        _dendro.Legend.Position = 12
+                    Case GetRadioButtonQ().Name
+                        _dendro.Legend.Inside = 1
+                        _dendro.Legend.Position = 10
+                    ' An unmatched radio button leaves the legend as it was but still redraws.
+                    Case Else
+
+                End Select
+                Replot_Dendro()
+            End If
+        End If
+    End Sub
+End Class
+End Namespace

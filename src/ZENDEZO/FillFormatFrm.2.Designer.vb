@@ -1,0 +1,62 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class FillFormatFrm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents PanelSlot01 As RenlevoControls.PanelNC
+    Friend WithEvents LabelSlot02 As RenlevoControls.LabelNC
+    Friend WithEvents PanelSlot03 As RenlevoControls.PanelNC
+    Friend WithEvents LabelSlot04 As RenlevoControls.LabelNC
+    Friend WithEvents PanelSlot05 As RenlevoControls.PanelNC
+    Friend WithEvents LabelSlot06 As RenlevoControls.LabelNC
+    Friend WithEvents PanelSlot07 As RenlevoControls.PanelNC
+    Friend WithEvents LabelSlot08 As RenlevoControls.LabelNC
+    Friend WithEvents PanelSlot09 As RenlevoControls.PanelNC
+    Friend WithEvents LabelSlot10 As RenlevoControls.LabelNC
+    Friend WithEvents PanelSlot11 As RenlevoControls.PanelNC
+    Friend WithEvents LabelSlot12 As RenlevoControls.LabelNC
+    Friend WithEvents PanelSlot13 As RenlevoControls.PanelNC
+    Friend WithEvents LabelSlot14 As RenlevoControls.LabelNC
+    Friend WithEvents PanelSlot15 As RenlevoControls.PanelNC
+    Friend WithEvents LabelSlot16 As RenlevoControls.LabelNC
+    Friend WithEvents PanelSlot17 As RenlevoControls.PanelNC
+    Friend WithEvents LabelSlot18 As RenlevoControls.LabelNC
+    Friend WithEvents PanelSlot19 As RenlevoControls.PanelNC
+    Friend WithEvents LabelSlot20 As RenlevoControls.LabelNC
+    Friend WithEvents PanelSlot21 As RenlevoControls.PanelNC
+    Friend WithEvents LabelSlot22 As RenlevoControls.LabelNC
+    Friend WithEvents PanelSlot23 As RenlevoControls.PanelNC
+    Friend WithEvents LabelSlot24 As RenlevoControls.LabelNC
+    Friend WithEvents PanelSlot25 As RenlevoControls.PanelNC
+    Friend WithEvents LabelSlot26 As RenlevoControls.LabelNC
+    Friend WithEvents PanelSlot27 As RenlevoControls.PanelNC
+    Friend WithEvents LabelSlot28 As RenlevoControls.LabelNC
+    Friend WithEvents PanelSlot29 As RenlevoControls.PanelNC
+    Friend WithEvents LabelSlot30 As RenlevoControls.LabelNC
+    Friend WithEvents PanelSlot31 As RenlevoControls.PanelNC
+    Friend WithEvents LabelSlot32 As RenlevoControls.LabelNC
+    Friend WithEvents PanelSlot33 As RenlevoControls.PanelNC
+    Friend WithEvents LabelSlot34 As RenlevoControls.LabelNC
+    Friend WithEvents PanelSlot35 As RenlevoControls.PanelNC
+    Friend WithEvents LabelSlot36 As RenlevoControls.LabelNC
+    Friend WithEvents PanelSlot37 As RenlevoControls.PanelNC
+    Friend WithEvents LabelSlot38 As RenlevoControls.LabelNC
+    Friend WithEvents PanelSlot39 As RenlevoControls.PanelNC
+    Friend WithEvents LabelSlot40 As RenlevoControls.LabelNC
+    Friend WithEvents PanelSlot41 As RenlevoControls.PanelNC
+    Friend WithEvents LabelSlot42 As RenlevoControls.LabelNC
+    Friend WithEvents PanelSlot43 As RenlevoControls.PanelNC
+    Friend WithEvents LabelSlot44 As RenlevoControls.LabelNC
+    Friend WithEvents PanelSlot45 As RenlevoControls.PanelNC
+    Friend WithEvents LabelSlot46 As RenlevoControls.LabelNC
+    Friend WithEvents PanelSlot47 As RenlevoControls.PanelNC
+    Friend WithEvents LabelSlot48 As RenlevoControls.LabelNC
+    Friend WithEvents PanelSlot49 As RenlevoControls.PanelNC
+    Friend WithEvents LabelSlot50 As RenlevoControls.LabelNC
+    Friend WithEvents PanelSlot51 As RenlevoControls.PanelNC
+    Friend WithEvents LabelSlot52 As RenlevoControls.LabelNC
+    Friend WithEvents PanelSlot53 As RenlevoControls.PanelNC
+    Friend WithEvents LabelSlot54 As RenlevoControls.LabelNC
+    Friend WithEvents PanelSlot55 As RenlevoControls.PanelNC
+    Friend WithEvents LabelSlot56 As RenlevoControls.LabelNC
+End Class
+End Namespace

@@ -1,0 +1,61 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class FillFormatFrm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents label176 As RenlevoControls.LabelNC
+    Friend WithEvents panelNc158 As RenlevoControls.PanelNC
+    Friend WithEvents label177 As RenlevoControls.LabelNC
+    Friend WithEvents panelNc160 As RenlevoControls.PanelNC
+    Friend WithEvents label178 As RenlevoControls.LabelNC
+    Friend WithEvents panelNc162 As RenlevoControls.PanelNC
+    Friend WithEvents label179 As RenlevoControls.LabelNC
+    Friend WithEvents panelNc164 As RenlevoControls.PanelNC
+    Friend WithEvents label180 As RenlevoControls.LabelNC
+    Friend WithEvents panelNc166 As RenlevoControls.PanelNC
+    Friend WithEvents label181 As RenlevoControls.LabelNC
+    Friend WithEvents panelNc168 As RenlevoControls.PanelNC
+    Friend WithEvents label182 As RenlevoControls.LabelNC
+    Friend WithEvents panelNc170 As RenlevoControls.PanelNC
+    Friend WithEvents label183 As RenlevoControls.LabelNC
+    Friend WithEvents panelNc172 As RenlevoControls.PanelNC
+    Friend WithEvents label184 As RenlevoControls.LabelNC
+    Friend WithEvents panelNc174 As RenlevoControls.PanelNC
+    Friend WithEvents label185 As RenlevoControls.LabelNC
+    Friend WithEvents panelNc176 As RenlevoControls.PanelNC
+    Friend WithEvents label186 As RenlevoControls.LabelNC
+    Friend WithEvents panelNc178 As RenlevoControls.PanelNC
+    Friend WithEvents label187 As RenlevoControls.LabelNC
+    Friend WithEvents panelNc180 As RenlevoControls.PanelNC
+    Friend WithEvents label188 As RenlevoControls.LabelNC
+    Friend WithEvents panelNc182 As RenlevoControls.PanelNC
+    Friend WithEvents label189 As RenlevoControls.LabelNC
+    Friend WithEvents panelNc184 As RenlevoControls.PanelNC
+    Friend WithEvents label190 As RenlevoControls.LabelNC
+    Friend WithEvents panelNc186 As RenlevoControls.PanelNC
+    Friend WithEvents label191 As RenlevoControls.LabelNC
+    Friend WithEvents panelNc188 As RenlevoControls.PanelNC
+    Friend WithEvents label192 As RenlevoControls.LabelNC
+    Friend WithEvents panelNc190 As RenlevoControls.PanelNC
+    Friend WithEvents label193 As RenlevoControls.LabelNC
+    Friend WithEvents panelNc192 As RenlevoControls.PanelNC
+    Friend WithEvents label194 As RenlevoControls.LabelNC
+    Friend WithEvents panelNc194 As RenlevoControls.PanelNC
+    Friend WithEvents label195 As RenlevoControls.LabelNC
+    Friend WithEvents panelNc196 As RenlevoControls.PanelNC
+    Friend WithEvents label196 As RenlevoControls.LabelNC
+    Friend WithEvents panelNc198 As RenlevoControls.PanelNC
+    Friend WithEvents label197 As RenlevoControls.LabelNC
+    Friend WithEvents panelNc200 As RenlevoControls.PanelNC
+    Friend WithEvents label198 As RenlevoControls.LabelNC
+    Friend WithEvents panelNc202 As RenlevoControls.PanelNC
+    Friend WithEvents label199 As RenlevoControls.LabelNC
+    Friend WithEvents panelNc204 As RenlevoControls.PanelNC
+    Friend WithEvents label200 As RenlevoControls.LabelNC
+    Friend WithEvents panelNc206 As RenlevoControls.PanelNC
+    Friend WithEvents label201 As RenlevoControls.LabelNC
+    Friend WithEvents panelNc208 As RenlevoControls.PanelNC
+    Friend WithEvents label202 As RenlevoControls.LabelNC
+    Friend WithEvents panel1 As System.Windows.Forms.Panel
+    Friend WithEvents cancelButton As System.Windows.Forms.Button
+End Class
+End Namespace

@@ -1,0 +1,736 @@
+Imports Reporting
+
+Namespace ZENDEZO
+Partial Class ForestPlotFrm
+    Inherits System.Windows.Forms.Form
+
+#Region "Button Click"
+    ''' <summary>
+    ''' This is the shared click handler for every option button on the form. It finds the button by
+    ''' Name, records _activeItemCode for the item being edited, opens the matching editor or
+    ''' changes the plot structure, and then redraws the preview.
+    ''' </summary>
+    Private Sub ChartOptionClick(ByVal d As System.Object, ByVal e As System.EventArgs)
+
+        Dim ButtonName As String
+        Dim i, m, p, r, x, y, z As Integer
+        Dim OK As Boolean = True
+        Dim button As System.Windows.Forms.Button
+        Dim listBox As RenlevoControls.ListBoxNC
+
+        ' Clicks that arrive before the form is set up are ignored, and no redraw happens.
+        If _isInitialized2 Then
+            ' The sender must be a Button, otherwise CType throws InvalidCastException.
+            ButtonName = CType(d, System.Windows.Forms.Button).Name
+
+            ' Cases are tested in order and only the first match runs. Two buttons with the same
+            ' Name would both reach the first case.
+            Select Case True
+
+                Case (ButtonName = GetButtonControl04().Name)
+                    ' Codes 1xx are text lines, 1 to 42 are fonts, 2xx are ticks, formats and
+                    ' scaling, 3xx are comments and 5xx are line, fill and symbol styles. The add,
+                    ' remove and reorder cases leave the last code in place.
+                    _activeItemCode = 101
+                    AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47473), PlotStructure.Labs.Title1(2), FormKind)
+
+                Case (ButtonName = GetButtonControl06().Name)
+                    _activeItemCode = 102
+                    AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47510), PlotStructure.Labs.Title2(2), FormKind)
+
+                Case (ButtonName = GetButtonControl05().Name)
+                    _activeItemCode = 103
+                    AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47547), PlotStructure.Labs.Title1(3), FormKind)
+
+                Case (ButtonName = GetButtonControl03().Name)
+                    _activeItemCode = 104
+                    AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47590), PlotStructure.Labs.Title2(3), FormKind)
+
+                Case (ButtonName = GetButton112().Name)
+                    _activeItemCode = 105
+                    AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47633), PlotStructure.Labs.Title1(0), FormKind)
+
+                Case (ButtonName = GetButton09().Name)
+                    _activeItemCode = 106
+                    AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47672), PlotStructure.Labs.Title2(0), FormKind)
+
+                Case (ButtonName = GetButton073().Name)
+                    _activeItemCode = 107
+                    AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47711), PlotStructure.Labs.Title1(1), FormKind)
+
+                Case (ButtonName = GetButton05().Name)
+                    _activeItemCode = 108
+                    AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47752), PlotStructure.Labs.Title2(1), FormKind)
+
+                Case (ButtonName = GetButtonControl02().Name)
+                    _activeItemCode = 109
+                    ' The second argument swaps between 12 and 10 with orientation. Axes 0 and 1
+                    ' get 12 when Orientation is 0, and axes 2 and 3 get 10, so each pair always
+                    ' takes the opposite value of the other.
+                    If PlotStructure.PD.Orientation = 0 Then
+                        x = 12
+                    Else
+                        x = 10
+                    End If
+                    AxisHelper.EditTextLine(0, x, StringTable.ReadString(86689), PlotStructure.Axis(0).Label, FormKind)
+
+                Case (ButtonName = GetButtonControl12().Name)
+                    _activeItemCode = 110
+                    If PlotStructure.PD.Orientation = 0 Then
+                        x = 12
+                    Else
+                        x = 10
+                    End If
+                    AxisHelper.EditTextLine(1, x, StringTable.ReadString(86768), PlotStructure.Axis(1).Label, FormKind)
+
+                Case (ButtonName = GetButtonControl01().Name)
+                    _activeItemCode = 111
+                    If PlotStructure.PD.Orientation = 0 Then
+                        x = 10
+                    Else
+                        x = 12
+                    End If
+                    AxisHelper.EditTextLine(2, x, StringTable.ReadString(86847), PlotStructure.Axis(2).Label, FormKind)
+
+                Case (ButtonName = GetButtonControl10().Name)
+                    _activeItemCode = 112
+                    If PlotStructure.PD.Orientation = 0 Then
+                        x = 10
+                    Else
+                        x = 12
+                    End If
+                    AxisHelper.EditTextLine(3, x, StringTable.ReadString(86922), PlotStructure.Axis(3).Label, FormKind)
+
+                Case (ButtonName = GetButtonControl07().Name)
+                    _activeItemCode = 113
+                    ' The reference labels of axes 0 and 1 always use 13. Those of axes 2 and 3
+                    ' switch to 3 when Orientation is not 0.
+                    x = 13
+                    AxisHelper.EditTextLine(0, x, StringTable.ReadString(86997), PlotStructure.Axis(0).Ref.Label, FormKind)
+
+                Case (ButtonName = GetButtonControl14().Name)
+                    _activeItemCode = 114
+                    x = 13
+                    AxisHelper.EditTextLine(1, x, StringTable.ReadString(87096), PlotStructure.Axis(1).Ref.Label, FormKind)
+
+                Case (ButtonName = GetButtonControl16().Name)
+                    If PlotStructure.PD.Orientation = 0 Then
+                        x = 13
+                    Else
+                        x = 3
+                    End If
+                    _activeItemCode = 115
+                    AxisHelper.EditTextLine(2, x, StringTable.ReadString(87195), PlotStructure.Axis(2).Ref.Label, FormKind)
+
+                Case (ButtonName = GetButtonControl08().Name)
+                    _activeItemCode = 116
+                    If PlotStructure.PD.Orientation = 0 Then
+                        x = 13
+                    Else
+                        x = 3
+                    End If
+                    AxisHelper.EditTextLine(3, x, StringTable.ReadString(87288), PlotStructure.Axis(3).Ref.Label, FormKind)
+
+                Case (ButtonName = GetButtonControl09().Name)
+                    _activeItemCode = 117
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48201), PlotStructure.Legend.Label, FormKind)
+
+                Case (ButtonName = GetButton54().Name)
+                    _activeItemCode = 118
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48244), PlotStructure.Legend.Label2, FormKind)
+
+                Case (ButtonName = GetButton4().Name)
+                    _activeItemCode = 1
+                    ' The font editor receives the button and may change it. The setter stores it
+                    ' back so the change stays on the form.
+                    button = GetButton4()
+                    AxisHelper.EditLabelFont(button, PlotStructure.Labs.Title1(2), StringTable.ReadString(48287), FormKind)
+                    SetButton4(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetButton6().Name)
+                    _activeItemCode = 2
+                    button = GetButton6()
+                    AxisHelper.EditLabelFont(button, PlotStructure.Labs.Title2(2), StringTable.ReadString(48354), FormKind)
+                    SetButton6(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetButton7().Name)
+                    _activeItemCode = 3
+                    button = GetButton7()
+                    AxisHelper.EditLabelFont(button, PlotStructure.Labs.Title1(3), StringTable.ReadString(48421), FormKind)
+                    SetButton7(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetButton5().Name)
+                    _activeItemCode = 4
+                    button = GetButton5()
+                    AxisHelper.EditLabelFont(button, PlotStructure.Labs.Title2(3), StringTable.ReadString(48494), FormKind)
+                    SetButton5(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetButton122().Name)
+                    _activeItemCode = 5
+                    button = GetButton122()
+                    AxisHelper.EditLabelFont(button, PlotStructure.Labs.Title1(0), StringTable.ReadString(48567), FormKind)
+                    SetButton122(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetButton102().Name)
+                    _activeItemCode = 6
+                    button = GetButton102()
+                    AxisHelper.EditLabelFont(button, PlotStructure.Labs.Title2(0), StringTable.ReadString(48636), FormKind)
+                    SetButton102(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetButton08().Name)
+                    _activeItemCode = 7
+                    button = GetButton08()
+                    AxisHelper.EditLabelFont(button, PlotStructure.Labs.Title1(1), StringTable.ReadString(48705), FormKind)
+                    SetButton08(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetButton06().Name)
+                    _activeItemCode = 8
+                    button = GetButton06()
+                    AxisHelper.EditLabelFont(button, PlotStructure.Labs.Title2(1), StringTable.ReadString(48776), FormKind)
+                    SetButton062(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetButton32().Name)
+                    _activeItemCode = 9
+                    button = GetButton32()
+                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.Label, StringTable.ReadString(48847), FormKind)
+                    SetButton32(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetButton3().Name)
+                    _activeItemCode = 34
+                    button = GetButton3()
+                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.Label2, StringTable.ReadString(48910), FormKind)
+                    SetButton3(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetButton13().Name)
+                    _activeItemCode = 10
+                    button = GetButton13()
+                    AxisHelper.EditLabelFont(button, PlotStructure.Axis(0).Ref.Label, StringTable.ReadString(48973), FormKind)
+                    SetButton132(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetResetButton2().Name)
+                    _activeItemCode = 61
+                    button = GetResetButton2()
+                    AxisHelper.EditLabelFont(button, PlotStructure.DataLabel, StringTable.ReadString(52164), FormKind)
+                    SetResetButton(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetApplyButton().Name)
+                    _activeItemCode = 62
+                    If PlotStructure.PD.Orientation = 0 Then
+                        x = 12
+                    Else
+                        x = 10
+                    End If
+                    AxisHelper.EditTextLine(0, x, StringTable.ReadString(52229), PlotStructure.DataLabel, FormKind)
+
+                Case (ButtonName = GetButtonControl15().Name)
+                    _activeItemCode = 11
+                    button = GetButtonControl15()
+                    AxisHelper.EditLabelFont(button, PlotStructure.Axis(1).Ref.Label, StringTable.ReadString(49048), FormKind)
+                    SetButtonControl15(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetButtonControl17().Name)
+                    _activeItemCode = 12
+                    button = GetButtonControl17()
+                    AxisHelper.EditLabelFont(button, PlotStructure.Axis(2).Ref.Label, StringTable.ReadString(49125), FormKind)
+                    SetButton01(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetButton14().Name)
+                    _activeItemCode = 13
+                    button = GetButton14()
+                    AxisHelper.EditLabelFont(button, PlotStructure.Axis(3).Ref.Label, StringTable.ReadString(49198), FormKind)
+                    SetButton14(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetButton8().Name)
+                    _activeItemCode = 14
+                    button = GetButton8()
+                    AxisHelper.EditLabelFont(button, PlotStructure.Axis(0).Label, StringTable.ReadString(87381), FormKind)
+                    SetButton8(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetButtonControl13().Name)
+                    _activeItemCode = 15
+                    button = GetButtonControl13()
+                    AxisHelper.EditLabelFont(button, PlotStructure.Axis(1).Label, StringTable.ReadString(87488), FormKind)
+                    SetButtonControl13(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetButton9().Name)
+                    _activeItemCode = 16
+                    button = GetButton9()
+                    AxisHelper.EditLabelFont(button, PlotStructure.Axis(2).Label, StringTable.ReadString(87595), FormKind)
+                    SetButton9(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetButtonControl11().Name)
+                    _activeItemCode = 17
+                    button = GetButtonControl11()
+                    AxisHelper.EditLabelFont(button, PlotStructure.Axis(3).Label, StringTable.ReadString(87698), FormKind)
+                    SetButtonControl11(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetButton043().Name)
+                    _activeItemCode = 18
+                    button = GetButton043()
+                    ' Entry 0 of GLab is the entry shared by all groups. It is edited directly,
+                    ' without a list selection.
+                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.GLab(0).TxT, StringTable.ReadString(49581), FormKind)
+                    SetButton043(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetButton063().Name)
+                    _activeItemCode = 19
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), PlotStructure.Legend.GLab(0).TxT, FormKind)
+
+                Case (ButtonName = GetButton052().Name)
+                    _activeItemCode = 20
+                    ' The list row is 0-based and GroupOrder is 1-based, so the row plus 1 is
+                    ' looked up to get the group number. The caption shows that group number, not
+                    ' the row.
+                    x = PlotStructure.Legend.GroupOrder(GetCheckedListBox18().SelectedIndex + 1)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) + x.ToString + StringTable.ReadString(49740), PlotStructure.Legend.GLab(x).TxT, FormKind)
+
+                Case (ButtonName = GetForestButton().Name)
+                    _activeItemCode = 21
+                    x = PlotStructure.Legend.GroupOrder(GetCheckedListBox18().SelectedIndex + 1)
+                    button = GetForestButton()
+                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.GLab(x).TxT, StringTable.ReadString(49713) + x.ToString + StringTable.ReadString(49767), FormKind)
+                    SetForestButton(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetLayoutFontButton().Name)
+                    _activeItemCode = 22
+                    button = GetLayoutFontButton()
+                    ' TLab(0) is the entry shared by all legend labels. _pendingText is only part
+                    ' of the caption.
+                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.TLab(0).TxT, StringTable.ReadString(49824) + _pendingText + StringTable.ReadString(49767), FormKind)
+                    SetLayoutFontButton(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetLabelFontButton().Name)
+                    _activeItemCode = 23
+                    ' _legendIndexMap turns the selected row plus 1 into the TLab index.
+                    ' _legendNames is indexed with the same mapped value.
+                    x = _legendIndexMap(GetCheckedListBox1().SelectedIndex + 1)
+                    button = GetLabelFontButton()
+                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.TLab(x).TxT, StringTable.ReadString(49824) + _pendingText + StringTable.ReadString(49839) + _legendNames(x) + StringTable.ReadString(49844), FormKind)
+                    SetLabelFontButton(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetLayoutShiftButton().Name)
+                    _activeItemCode = 24
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49824) + _pendingText + StringTable.ReadString(49740), PlotStructure.Legend.TLab(0).TxT, FormKind)
+
+                Case (ButtonName = GetLabelShiftButton().Name)
+                    _activeItemCode = 25
+                    y = _legendIndexMap(GetCheckedListBox1().SelectedIndex + 1)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49824) + _pendingText + StringTable.ReadString(49839) + _legendNames(y) + StringTable.ReadString(49903), PlotStructure.Legend.TLab(y).TxT, FormKind)
+
+                Case (ButtonName = GetButton012().Name)
+                    _activeItemCode = 26
+                    button = GetButton012()
+                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.VLab(0).TxT, StringTable.ReadString(49932), FormKind)
+                    SetButton012(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetButton053().Name)
+                    _activeItemCode = 27
+                    ' _vLabOrder and _sLabOrder map list rows to VLab and SLab indexes in the same
+                    ' way GroupOrder does for GLab.
+                    x = _vLabOrder(GetCheckedListBox17().SelectedIndex + 1)
+                    button = GetButton053()
+                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.VLab(x).TxT, StringTable.ReadString(50023) + x.ToString + StringTable.ReadString(49767), FormKind)
+                    SetButton052(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetButton07().Name)
+                    _activeItemCode = 28
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), PlotStructure.Legend.VLab(0).TxT, FormKind)
+
+                Case (ButtonName = GetButton04().Name)
+                    _activeItemCode = 29
+                    y = _vLabOrder(GetCheckedListBox17().SelectedIndex + 1)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) + y.ToString + StringTable.ReadString(49740), PlotStructure.Legend.VLab(y).TxT, FormKind)
+
+                Case (ButtonName = GetButton033().Name)
+                    _activeItemCode = 30
+                    button = GetButton033()
+                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.SLab(0).TxT, StringTable.ReadString(50121), FormKind)
+                    SetButton033(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetButton072().Name)
+                    _activeItemCode = 31
+                    x = _sLabOrder(GetCheckedListBox16().SelectedIndex + 1)
+                    button = GetButton072()
+                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.SLab(x).TxT, StringTable.ReadString(50216) + x.ToString + StringTable.ReadString(49767), FormKind)
+                    SetButton07(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetButton022().Name)
+                    _activeItemCode = 32
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), PlotStructure.Legend.SLab(0).TxT, FormKind)
+
+                Case (ButtonName = GetButton062().Name)
+                    _activeItemCode = 33
+                    y = _sLabOrder(GetCheckedListBox16().SelectedIndex + 1)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) + y.ToString + StringTable.ReadString(49740), PlotStructure.Legend.SLab(y).TxT, FormKind)
+
+                Case (ButtonName = GetButton28().Name)
+                    _activeItemCode = 35
+                    x = PlotStructure.Legend.GroupOrder(GetCheckedListBox18().SelectedIndex + 1)
+                    button = GetButton28()
+                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.GLab(x).Title, StringTable.ReadString(50322), FormKind)
+                    SetButton28(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetButton27().Name)
+                    _activeItemCode = 36
+                    x = PlotStructure.Legend.GroupOrder(GetCheckedListBox18().SelectedIndex + 1)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) + x.ToString + StringTable.ReadString(50403), PlotStructure.Legend.GLab(x).Title, FormKind)
+
+                Case (ButtonName = GetButton22().Name)
+                    _activeItemCode = 37
+                    y = _legendIndexMap(GetCheckedListBox1().SelectedIndex + 1)
+                    button = GetButton22()
+                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.TLab(y).Title, StringTable.ReadString(50430), FormKind)
+                    SetButton2(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetButton1().Name)
+                    _activeItemCode = 38
+                    y = _legendIndexMap(GetCheckedListBox1().SelectedIndex + 1)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49824) + _pendingText + StringTable.ReadString(50523) + y.ToString + StringTable.ReadString(50403), PlotStructure.Legend.TLab(y).Title, FormKind)
+
+                Case (ButtonName = GetButton31().Name)
+                    _activeItemCode = 39
+                    y = _vLabOrder(GetCheckedListBox17().SelectedIndex + 1)
+                    button = GetButton31()
+                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.VLab(y).Title, StringTable.ReadString(50526), FormKind)
+                    SetButton31(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetButton30().Name)
+                    _activeItemCode = 40
+                    y = _vLabOrder(GetCheckedListBox17().SelectedIndex + 1)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) + y.ToString + StringTable.ReadString(50403), PlotStructure.Legend.VLab(y).Title, FormKind)
+
+                Case (ButtonName = GetButton36().Name)
+                    _activeItemCode = 41
+                    y = _sLabOrder(GetCheckedListBox16().SelectedIndex + 1)
+                    button = GetButton31()
+                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.SLab(y).Title, StringTable.ReadString(50526), FormKind)
+                    SetButton31(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetButton35().Name)
+                    _activeItemCode = 42
+                    y = _sLabOrder(GetCheckedListBox16().SelectedIndex + 1)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) + y.ToString + StringTable.ReadString(50403), PlotStructure.Legend.SLab(y).Title, FormKind)
+
+                Case (ButtonName = GetButton11().Name)
+                    _activeItemCode = 201
+                    button = GetButton11()
+                    ' The last argument is 0 for axes 0 and 1 and 1 for axes 2 and 3. Minor ticks
+                    ' are offered here only for axes 0 and 1.
+                    AxisHelper.EditTickmarks(0, button, PlotStructure.Axis(0).Line, PlotStructure.Axis(0).TickMajor, StringTable.ReadString(87801), 0, FormKind)
+                    SetButton112(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetButton12().Name)
+                    _activeItemCode = 202
+                    button = GetButton12()
+                    AxisHelper.EditTickmarks(0, button, PlotStructure.Axis(0).Line, PlotStructure.Axis(0).TickMinor, StringTable.ReadString(87872), 0, FormKind)
+                    SetButton12(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetButton03().Name)
+                    _activeItemCode = 203
+                    button = GetButton03()
+                    AxisHelper.EditTickmarks(0, button, PlotStructure.Axis(1).Line, PlotStructure.Axis(1).TickMajor, StringTable.ReadString(87943), 0, FormKind)
+                    SetButton032(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetButton023().Name)
+                    _activeItemCode = 204
+                    button = GetButton023()
+                    AxisHelper.EditTickmarks(0, button, PlotStructure.Axis(1).Line, PlotStructure.Axis(1).TickMinor, StringTable.ReadString(88014), 0, FormKind)
+                    SetButton022(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetButton10().Name)
+                    _activeItemCode = 205
+                    button = GetButton10()
+                    AxisHelper.EditTickmarks(0, button, PlotStructure.Axis(2).Line, PlotStructure.Axis(2).TickMajor, StringTable.ReadString(88085), 1, FormKind)
+                    SetButton10(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetButton042().Name)
+                    _activeItemCode = 207
+                    button = GetButton042()
+                    AxisHelper.EditTickmarks(0, button, PlotStructure.Axis(3).Line, PlotStructure.Axis(3).TickMajor, StringTable.ReadString(88140), 1, FormKind)
+                    SetButton04(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetCopyButton().Name)
+                    _activeItemCode = 209
+                    AxisHelper.EditNumberFormat(StringTable.ReadString(88195), PlotStructure.Axis(0).Ref.Format, FormKind)
+
+                Case (ButtonName = GetHelpButton().Name)
+                    _activeItemCode = 210
+                    AxisHelper.EditNumberFormat(StringTable.ReadString(88240), PlotStructure.Axis(1).Ref.Format, FormKind)
+
+                Case (ButtonName = GetSaveButton().Name)
+                    _activeItemCode = 211
+                    AxisHelper.EditNumberFormat(StringTable.ReadString(88285), PlotStructure.DataLabelFormat, FormKind)
+
+                ' Both buttons open the same scaling editor, which covers axes 0 and 1 together.
+                Case (ButtonName = GetButtonSlot1().Name OrElse ButtonName = GetButtonSlot4().Name)
+                    _activeItemCode = 218
+                    AxisHelper.EditAxisScaling(PlotStructure.Axis(0), PlotStructure.Axis(1), _majorTicksOn01, _dataOffset, StringTable.ReadString(88320), FormKind, False)
+
+                ' This and the next case open the same dialog with the same arguments. Only
+                ' _activeItemCode differs.
+                Case (ButtonName = GetButtonSlot3().Name)
+                    _activeItemCode = 219
+                    PlotFormFactory.ShowAxisExtendDialog(PlotStructure.Meta, StringTable.ReadString(51528), FormKind)
+
+                Case (ButtonName = GetButtonSlot2().Name)
+                    _activeItemCode = 220
+                    PlotFormFactory.ShowAxisExtendDialog(PlotStructure.Meta, StringTable.ReadString(51528), FormKind)
+
+                    'Comments
+                Case (ButtonName = GetButton02().Name)
+                    _activeItemCode = 321
+                    button = GetButton02()
+                    ' The comment list row plus 1 gives the comment index, the same mapping used
+                    ' by the remove case.
+                    AxisHelper.EditLabelFont(button, PlotStructure.Labs.Comments(GetCheckedListBox22().SelectedIndex + 1), StringTable.ReadString(51897), FormKind)
+                    SetButton02(CType(button, RenlevoControls.ButtonNC))
+
+                Case (ButtonName = GetCloseButton().Name)
+                    _activeItemCode = 561
+                    AxisHelper.ShowLineFormDialog(StringTable.ReadString(88397), PlotStructure.BarS.ConnectBetweenMeans.Line, PlotStructure.BarS.ConnectBetweenMeans.LineAddEnds, True, StringTable.ReadString(78172), Enums._SourceType.Fills, PlotStructure.BarS.FillGroups, FormKind, False, 0)
+
+                Case (ButtonName = GetRunButton().Name)
+                    _activeItemCode = 562
+                    AxisHelper.ShowLineFormDialog(StringTable.ReadString(88460), PlotStructure.BarS.ConnectWithinMeans.Line, PlotStructure.BarS.ConnectWithinMeans.LineAddEnds, False, StringTable.ReadString(78172), Enums._SourceType.Fills, PlotStructure.BarS.FillGroups, FormKind, False, 0)
+
+                Case (ButtonName = GetRefreshButton().Name)
+                    _activeItemCode = 557
+                    ' The border editor uses the short overload, with no fill groups.
+                    AxisHelper.ShowLineFormDialog(StringTable.ReadString(78149), PlotStructure.BarS.Border.Line, PlotStructure.BarS.Border.LineAddEnds, FormKind)
+
+                Case (ButtonName = GetExportButton().Name)
+                    _activeItemCode = 558
+                    AxisHelper.ShowLineFormDialog(StringTable.ReadString(88521), PlotStructure.BarS.Line.Line, PlotStructure.BarS.Line.LineAddEnds, True, StringTable.ReadString(88554), Enums._SourceType.Fills, PlotStructure.BarS.FillGroups, FormKind, False, 0)
+
+                Case (ButtonName = GetCancelButton().Name)
+                    _activeItemCode = 559
+                    AxisHelper.ShowSymbolFormatDialog(StringTable.ReadString(181957), PlotStructure.BarS.SymGroups, FormKind)
+
+                Case (ButtonName = GetExitButton().Name)
+                    _activeItemCode = 560
+                    AxisHelper.ShowFillDialog3(StringTable.ReadString(78172), PlotStructure.BarS.FillGroups, FormKind)
+
+                Case (ButtonName = GetForestButtonTwo().Name)
+                    ' Adding a reference line raises the count first, so NumLines - 1 below is the
+                    ' previous last line. Its style is cloned so the new line starts with the same
+                    ' look but can be edited without changing the old one. This needs at least one
+                    ' line to exist already, which the remove case keeps true.
+                    PlotStructure.NumLines = PlotStructure.NumLines + 1
+                    ReDim Preserve PlotStructure.Line(PlotStructure.NumLines)
+                    With PlotStructure.Line(PlotStructure.NumLines)
+                        .Active = 1
+                        ' The new line spans the whole reference range: X from Axis(2) and Y from
+                        ' Axis(0), stored as strings.
+                        .X1 = CStr(PlotStructure.Axis(2).Ref.Minimum)
+                        .X2 = CStr(PlotStructure.Axis(2).Ref.Maximum)
+                        .Y1 = CStr(PlotStructure.Axis(0).Ref.Minimum)
+                        .Y2 = CStr(PlotStructure.Axis(0).Ref.Maximum)
+                        .Line = CType(PlotStructure.Line(PlotStructure.NumLines - 1).Line.Clone, LegendStructures.LineGroupsStructure)
+                    End With
+                    ' VLab holds the common entry at 0, the line labels at 1..NumLines and the
+                    ' extra-line labels after them. A new line label has to go between those two
+                    ' blocks. The old array is copied first because the ReDim below has no
+                    ' Preserve and clears it.
+                    z = PlotStructure.Legend.NumVLab
+                    Dim VLab(z) As LegendStructures.LegendGroupType
+                    For i = 0 To PlotStructure.Legend.NumVLab
+                        VLab(i) = CType(PlotStructure.Legend.VLab(i).Clone, LegendStructures.LegendGroupType)
+                    Next i
+                    ' Example: 2 lines and 1 extra line give an old VLab of 0..3. After the add,
+                    ' NumLines is 3 and NumVLab is 4. Entries 0..2 are copied, 3 is built fresh,
+                    ' and the old 3 moves to 4.
+                    PlotStructure.Legend.NumVLab = PlotStructure.NumLines + PlotStructure.NumExtraLines
+
+                    ReDim PlotStructure.Legend.VLab(PlotStructure.Legend.NumVLab)
+                    For i = 0 To PlotStructure.NumLines
+                        If i < PlotStructure.NumLines Then
+                            PlotStructure.Legend.VLab(i) = CType(VLab(i).Clone, LegendStructures.LegendGroupType)
+                        Else
+                            ' Only the new line's entry (i = NumLines) is built here. The renderer
+                            ' sets it up as kind 3, with the line number in the caption.
+                            PlotRenderer3.ConfigureLegendGroup(3, PlotStructure.NumLines, PlotStructure.Legend.VLab(i))
+                        End If
+                    Next i
+                    ' This reads the extra-line labels from old indexes NumLines .. NumLines +
+                    ' NumExtraLines - 1, using the new NumLines. So the old VLab must end at old
+                    ' NumLines + NumExtraLines, or this goes past its end.
+                    For p = 1 To PlotStructure.NumExtraLines
+                        PlotStructure.Legend.VLab(p + PlotStructure.NumLines) = CType(VLab(p + PlotStructure.NumLines - 1).Clone, LegendStructures.LegendGroupType)
+                    Next p
+                    ' The list rows are 0-based while lines start at 1, so NumLines - 1 is the row
+                    ' of the line just added.
+                    FillLineList(PlotStructure.NumLines - 1)
+                    FillLegendLabelList(PlotStructure.NumLines - 1)
+
+                Case (ButtonName = GetButtonSlot9().Name)
+                    r = GetCheckedListBox20().SelectedIndex + 1
+                    ' At least one line is always kept, since adding a line clones the last one. r
+                    ' is the 1-based index of the selected row.
+                    If PlotStructure.NumLines > 1 And r >= 0 Then
+                        PlotFormFactory.RemoveArrayItem(PlotStructure.NumLines, r, PlotStructure.Line)
+                        ' The legend label is removed at the same index as the line, so line i and
+                        ' VLab(i) stay paired.
+                        PlotFormFactory.RemoveArrayItem(PlotStructure.Legend.NumVLab, r, PlotStructure.Legend.VLab)
+                        FillLineList(PlotStructure.NumLines - 1)
+                        FillLegendLabelList(PlotStructure.NumLines - 1)
+                    End If
+
+                Case (ButtonName = GetButton01().Name)
+                    'Comments
+                    PlotStructure.Labs.NumComments = PlotStructure.Labs.NumComments + 1
+                    ReDim Preserve PlotStructure.Labs.Comments(PlotStructure.Labs.NumComments)
+                    PlotStructure.Labs.Comments(PlotStructure.Labs.NumComments) = CType(PlotStructure.Labs.Comments(PlotStructure.Labs.NumComments - 1).Clone, LegendStructures.TextLineStructure)
+                    With PlotStructure.Labs.Comments(PlotStructure.Labs.NumComments)
+                        .Active = 1
+                        .ShiftV(.LayType) = 0
+                        .ShiftH(.LayType) = 0
+                        .Rotation(.LayType) = 0
+                        .LocationV(.LayType) = ""
+                        .LocationH(.LayType) = ""
+                        ' The default text ends with the new comment's number, e.g. the third
+                        ' comment gets the prefix plus "3".
+                        .Text = StringTable.ReadString(54920) + PlotStructure.Labs.NumComments.ToString
+                    End With
+                    FillCommentList(PlotStructure.Labs.NumComments - 1)
+
+                Case (ButtonName = GetButtonSlot11().Name)
+                    r = GetCheckedListBox22().SelectedIndex + 1
+                    ' The last remaining comment cannot be removed, because adding a comment
+                    ' clones from it.
+                    If PlotStructure.Labs.NumComments > 1 And r >= 0 Then
+                        PlotFormFactory.RemoveArrayItem(PlotStructure.Labs.NumComments, r, PlotStructure.Labs.Comments)
+                        ' r - 1 is the list row where the removed comment was shown.
+                        FillCommentList(r - 1)
+                    End If
+
+                Case (ButtonName = GetButton032().Name)
+                    ' The row is read before the add, so the group list is refilled around the row
+                    ' that was selected when the button was pressed.
+                    r = GetCheckedListBox21().SelectedIndex + 1
+                    ' Groups and refs grow together. Group and Value are sized by NumGroups and
+                    ' Ref by NumRefs. The new Value slot keeps the default that ReDim Preserve
+                    ' gives it.
+                    PlotStructure.ExtraSymbols.NumGroups = PlotStructure.ExtraSymbols.NumGroups + 1
+                    PlotStructure.ExtraSymbols.NumRefs = PlotStructure.ExtraSymbols.NumRefs + 1
+                    ' Group and Value are resized together with one Preserve, and the Ref array is
+                    ' resized in the same statement.
+                    ReDim Preserve PlotStructure.ExtraSymbols.Group(PlotStructure.ExtraSymbols.NumGroups), PlotStructure.ExtraSymbols.Value(PlotStructure.ExtraSymbols.NumGroups), PlotStructure.ExtraSymbols.Ref(PlotStructure.ExtraSymbols.NumRefs)
+                    PlotStructure.ExtraSymbols.Group(PlotStructure.ExtraSymbols.NumGroups) = CType(PlotStructure.ExtraSymbols.Group(PlotStructure.ExtraSymbols.NumGroups - 1).Clone, LegendStructures.SymbolStructure)
+                    With PlotStructure.ExtraSymbols.Ref(PlotStructure.ExtraSymbols.NumRefs)
+                        .Active = 1
+                        .LocationX = ""
+                        .LocationY = ""
+                    End With
+                    ' The symbol legend has one entry per ref, so NumSLab follows NumRefs, and the
+                    ' new SLab slot is built as kind 4.
+                    PlotStructure.Legend.NumSLab = PlotStructure.ExtraSymbols.NumRefs
+                    ReDim Preserve PlotStructure.Legend.SLab(PlotStructure.ExtraSymbols.NumRefs)
+
+                    PlotRenderer3.ConfigureLegendGroup(4, PlotStructure.ExtraSymbols.NumRefs, PlotStructure.Legend.SLab(PlotStructure.ExtraSymbols.NumRefs))
+                    FillExtraGroupList(r)
+                    FillExtraRefList(PlotStructure.ExtraSymbols.NumRefs)
+
+                Case (ButtonName = GetButtonSlot10().Name)
+                    r = GetCheckedListBox21().SelectedIndex + 1
+                    ' x is the group count before removal. m keeps the new selection inside the
+                    ' shorter list, e.g. with 3 groups, removing row 3 gives m = 2.
+                    x = PlotStructure.ExtraSymbols.NumGroups
+                    m = r
+                    If m > (x - 1) Then m = x - 1
+
+                    If x > 1 And r >= 0 Then
+                        ' NumSLab is set to NumRefs before removal, so SLab shrinks at the same
+                        ' index as Ref and the two stay paired.
+                        PlotStructure.Legend.NumSLab = PlotStructure.ExtraSymbols.NumRefs
+                        PlotFormFactory.RemoveArrayItem(PlotStructure.ExtraSymbols.NumGroups, r, PlotStructure.ExtraSymbols.Group)
+                        PlotFormFactory.RemoveArrayItem(PlotStructure.ExtraSymbols.NumRefs, r, PlotStructure.ExtraSymbols.Ref)
+                        ' Value is passed the local copy x rather than NumGroups, because the call
+                        ' above has already been given NumGroups.
+                        PlotFormFactory.RemoveArrayItem(x, r, PlotStructure.ExtraSymbols.Value)
+                        PlotFormFactory.RemoveArrayItem(PlotStructure.Legend.NumSLab, r, PlotStructure.Legend.SLab)
+                        FillExtraGroupList(m)
+                        FillExtraRefList(m)
+                    End If
+
+                Case (ButtonName = GetButtonSlot6().Name)
+                    'order
+                    y = GetCheckedListBox18().SelectedIndex + 1
+                    ' y is the 1-based position. Position 1 is already the top and 0 means nothing
+                    ' is selected, so neither moves anything. Setting OK to False skips the
+                    ' redraw.
+                    Select Case y
+                        Case 0, 1
+                            OK = False
+                        Case Else
+                            ' Example: with row 2 selected, y = 3 swaps GroupOrder(3) and
+                            ' GroupOrder(2). FillGroupList(1) then selects the moved entry in its
+                            ' new row.
+                            SpecialFunctions.Swap(PlotStructure.Legend.GroupOrder(y), PlotStructure.Legend.GroupOrder(y - 1))
+                            FillGroupList(y - 2)
+                    End Select
+
+                Case (ButtonName = GetButtonSlot5().Name)
+                    ' The group order has NumSyms positions. The entry at position NumSyms cannot
+                    ' move down, and no redraw follows.
+                    x = PlotStructure.NumSyms
+                    y = GetCheckedListBox18().SelectedIndex + 1
+                    Select Case y
+                        Case x
+                            OK = False
+                        Case Else
+                            SpecialFunctions.Swap(PlotStructure.Legend.GroupOrder(y), PlotStructure.Legend.GroupOrder(y + 1))
+                            ' After swapping with y + 1, the moved entry sits in list row y.
+                            FillGroupList(y)
+                    End Select
+
+                Case (ButtonName = GetButtonSlot8().Name)
+                    listBox = GetListBoxSlot1()
+                    ' The first argument selects the kind of move. OK goes in as an argument, and
+                    ' the redraw at the end reads it after the call. The list box is written back
+                    ' because the call can change its items.
+                    PlotRenderer3.ShiftSelectedItems(0, PlotStructure.Legend.NumEntryOrder, PlotStructure.Legend.EntryOrder, listBox, OK)
+                    SetListBoxSlot1(listBox)
+
+                Case (ButtonName = GetButtonSlot7().Name)
+                    listBox = GetListBoxSlot1()
+                    PlotRenderer3.ShiftSelectedItems(1, PlotStructure.Legend.NumEntryOrder, PlotStructure.Legend.EntryOrder, listBox, OK)
+                    SetListBoxSlot1(listBox)
+
+                Case (ButtonName = GetButtonSlot13().Name)
+                    listBox = GetListBoxSlot2()
+                    PlotRenderer3.ShiftSelectedItems(0, PlotStructure.NumOrder, PlotStructure.Order, listBox, OK)
+                    SetListBoxSlot2(listBox)
+
+                Case (ButtonName = GetButtonSlot12().Name)
+                    listBox = GetListBoxSlot2()
+                    PlotRenderer3.ShiftSelectedItems(1, PlotStructure.NumOrder, PlotStructure.Order, listBox, OK)
+                    SetListBoxSlot2(listBox)
+
+                Case (ButtonName = GetButtonSlot15().Name)
+                    listBox = GetListBoxSlot2()
+                    PlotRenderer3.ShiftSelectedItems(2, PlotStructure.NumOrder, PlotStructure.Order, listBox, OK)
+                    SetListBoxSlot2(listBox)
+
+                Case (ButtonName = GetButtonSlot14().Name)
+                    listBox = GetListBoxSlot2()
+                    PlotRenderer3.ShiftSelectedItems(3, PlotStructure.NumOrder, PlotStructure.Order, listBox, OK)
+                    SetListBoxSlot2(listBox)
+
+                ' This only sets a flag. The redraw below still runs.
+                Case (ButtonName = Button01().Name)
+                    _exGroupsChanged = 1
+
+            End Select
+
+            ' OK is set to False only by the reorder cases at the ends of their lists, or by the
+            ' list shifts. Every editor case redraws whatever the editor left in the plot
+            ' structure.
+            If OK Then
+                StartRedraw()
+            End If
+        End If
+    End Sub
+#End Region
+
+End Class
+End Namespace

@@ -1,0 +1,61 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class ForestPlotFrm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents PanelNc0 As RenlevoControls.PanelNC
+    Friend WithEvents PanelNc1 As RenlevoControls.PanelNC
+    Friend WithEvents PanelNc2 As RenlevoControls.PanelNC
+    Friend WithEvents PanelNc3 As RenlevoControls.PanelNC
+    Friend WithEvents PanelNc4 As RenlevoControls.PanelNC
+    Friend WithEvents PanelNc5 As RenlevoControls.PanelNC
+    Friend WithEvents PanelNc6 As RenlevoControls.PanelNC
+    Friend WithEvents PanelNc7 As RenlevoControls.PanelNC
+    Friend WithEvents PanelNc8 As RenlevoControls.PanelNC
+    Friend WithEvents PanelNc9 As RenlevoControls.PanelNC
+    Friend WithEvents PanelNc10 As RenlevoControls.PanelNC
+    Friend WithEvents PanelNc11 As RenlevoControls.PanelNC
+    Friend WithEvents ButtonOrange12 As RenlevoControls.ButtonOrange
+    Friend WithEvents ButtonOrange13 As RenlevoControls.ButtonOrange
+    Friend WithEvents ButtonOrange14 As RenlevoControls.ButtonOrange
+    Friend WithEvents TabPage15 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage16 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage17 As System.Windows.Forms.TabPage
+    Friend WithEvents PanelLabelTop18 As RenlevoControls.PanelLabelTop
+    Friend WithEvents PanelLabelTop19 As RenlevoControls.PanelLabelTop
+    Friend WithEvents PanelLabelTop20 As RenlevoControls.PanelLabelTop
+    Friend WithEvents PanelNc21 As RenlevoControls.PanelNC
+    Friend WithEvents HeadingUnderline22 As RenlevoControls.HeadingUnderline
+    Friend WithEvents PanelNc23 As RenlevoControls.PanelNC
+    Friend WithEvents HeadingUnderline24 As RenlevoControls.HeadingUnderline
+    Friend WithEvents PanelNc25 As RenlevoControls.PanelNC
+    Friend WithEvents HeadingUnderline26 As RenlevoControls.HeadingUnderline
+    Friend WithEvents PanelNc27 As RenlevoControls.PanelNC
+    Friend WithEvents HeadingUnderline28 As RenlevoControls.HeadingUnderline
+    Friend WithEvents PanelNc29 As RenlevoControls.PanelNC
+    Friend WithEvents HeadingUnderline30 As RenlevoControls.HeadingUnderline
+    Friend WithEvents PanelNc31 As RenlevoControls.PanelNC
+    Friend WithEvents HeadingUnderline32 As RenlevoControls.HeadingUnderline
+    Friend WithEvents PanelNc33 As RenlevoControls.PanelNC
+    Friend WithEvents HeadingUnderline34 As RenlevoControls.HeadingUnderline
+    Friend WithEvents PanelNc35 As RenlevoControls.PanelNC
+    Friend WithEvents HeadingUnderline36 As RenlevoControls.HeadingUnderline
+    Friend WithEvents ButtonOrange37 As RenlevoControls.ButtonOrange
+    Friend WithEvents TabPage38 As System.Windows.Forms.TabPage
+    Friend WithEvents PanelLabelTop39 As RenlevoControls.PanelLabelTop
+    Friend WithEvents LabelNc40 As RenlevoControls.LabelNC
+    Friend WithEvents PanelNc41 As RenlevoControls.PanelNC
+    Friend WithEvents HeadingUnderline42 As RenlevoControls.HeadingUnderline
+    Friend WithEvents LabelNc43 As RenlevoControls.LabelNC
+    Friend WithEvents LabelNc44 As RenlevoControls.LabelNC
+    Friend WithEvents HeadingUnderline45 As RenlevoControls.HeadingUnderline
+    Friend WithEvents SpinBoxNc46 As RenlevoControls.SpinBoxNC
+    Friend WithEvents SpinBoxNc47 As RenlevoControls.SpinBoxNC
+    Friend WithEvents LabelNc48 As RenlevoControls.LabelNC
+    Friend WithEvents HeadingUnderline49 As RenlevoControls.HeadingUnderline
+    Friend WithEvents LabelNc50 As RenlevoControls.LabelNC
+    Friend WithEvents LabelNc51 As RenlevoControls.LabelNC
+    Friend WithEvents HeadingUnderline52 As RenlevoControls.HeadingUnderline
+    Friend WithEvents CheckBoxNc53 As RenlevoControls.CheckBoxNC
+    Friend WithEvents PanelNc54 As RenlevoControls.PanelNC
+End Class
+End Namespace

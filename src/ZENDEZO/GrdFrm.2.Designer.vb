@@ -1,0 +1,65 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class GrdFrm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents fileExportSubsetS0Item As ToolStripMenuItem
+    Friend WithEvents fileExportSubsetS0zItem As ToolStripMenuItem
+    Friend WithEvents exportSubsetSeparator15 As ToolStripSeparator
+    Friend WithEvents fileExportSubsetAccess97Item As ToolStripMenuItem
+    Friend WithEvents fileExportSubsetExcel97Item As ToolStripMenuItem
+    Friend WithEvents fileExportSubsetExcelItem As ToolStripMenuItem
+    Friend WithEvents exportSubsetSeparator16 As ToolStripSeparator
+    Friend WithEvents fileExportSubsetCsvItem As ToolStripMenuItem
+    Friend WithEvents fileExportSubsetDelimitedItem As ToolStripMenuItem
+    Friend WithEvents fileExportSubsetFixedItem As ToolStripMenuItem
+    Friend WithEvents exportSubsetSeparator17 As ToolStripSeparator
+    Friend WithEvents fileExportSubsetOtherItem As ToolStripMenuItem
+    Friend WithEvents exportSubsetSeparator67 As ToolStripSeparator
+    Friend WithEvents separator9 As ToolStripSeparator
+    Friend WithEvents statusFilterButton As RenlevoControls.ButtonOrange
+    Friend WithEvents statusTransButton As RenlevoControls.ButtonOrange
+    Public WithEvents P_072_ProbCalc As ToolStripMenuItem
+    Friend WithEvents toolsSeparator71 As ToolStripSeparator
+    Public WithEvents P_138_ChiSquareESCalc As ToolStripMenuItem
+    Public WithEvents P_144_ORPropCalc As ToolStripMenuItem
+    Public WithEvents P_137_SDCalc As ToolStripMenuItem
+    Friend WithEvents survParmConvToolItem As ToolStripMenuItem
+    Public WithEvents P_093_DataReport As ToolStripMenuItem
+    Public WithEvents P_023_DataScreening As ToolStripMenuItem
+    Public WithEvents P_287_DataSim As ToolStripMenuItem
+    Public WithEvents P_260_DataMerge As ToolStripMenuItem
+    Friend WithEvents toolsSeparator72 As ToolStripSeparator
+    Friend WithEvents toolsSeparator74 As ToolStripSeparator
+    Friend WithEvents toolsSeparator77 As ToolStripSeparator
+    Public WithEvents P_184_TimeCalc_2 As ToolStripMenuItem
+    Public WithEvents Menu_Tools_Macros As ToolStripMenuItem
+    Public WithEvents Menu_Tools_Calculators As ToolStripMenuItem
+    Public WithEvents Menu_Tools_Data As ToolStripMenuItem
+    Friend WithEvents helpUpdaterItem As ToolStripMenuItem
+    Public WithEvents Context_Edit_VarInfo_Name As ToolStripMenuItem
+    Public WithEvents Context_Edit_VarInfo_Label As ToolStripMenuItem
+    Public WithEvents Context_Edit_VarInfo_DataType As ToolStripMenuItem
+    Public WithEvents Context_Edit_VarInfo_Format As ToolStripMenuItem
+    Public WithEvents Context_Edit_VarInfo_ValueLabels As ToolStripMenuItem
+    Friend WithEvents contextVarInfoValueOrderItem As ToolStripMenuItem
+    Public WithEvents Context_Edit_VarInfo_Transformation As ToolStripMenuItem
+    Friend WithEvents contextVarInfoNoteItem As ToolStripMenuItem
+    Friend WithEvents contextVarInfoFilterItem As ToolStripMenuItem
+    Public WithEvents Context_Edit_Sort As ToolStripMenuItem
+    Public WithEvents Context_Edit_Fill As ToolStripMenuItem
+    Friend WithEvents helpPanel As RenlevoControls.PanelNC
+    Friend WithEvents showHideToolbarButton As RenlevoControls.ButtonOrange
+    Friend WithEvents toolsSeparator46 As ToolStripSeparator
+    Friend WithEvents viContextRenameItem As ToolStripMenuItem
+    Friend WithEvents contextRenameItem As ToolStripMenuItem
+    Friend WithEvents fileRecentMenu As ToolStripMenuItem
+    Friend WithEvents dataMenu As ToolStripMenuItem
+    Friend WithEvents dataRenameItem As ToolStripMenuItem
+    Public WithEvents Menu_Data_VariableInfo As ToolStripMenuItem
+    Public WithEvents Menu_Data_VariableInfo_Name As ToolStripMenuItem
+    Public WithEvents Menu_Data_VariableInfo_Label As ToolStripMenuItem
+    Public WithEvents Menu_Data_VariableInfo_DataType As ToolStripMenuItem
+    Public WithEvents Menu_Data_VariableInfo_Format As ToolStripMenuItem
+    Public WithEvents Menu_Data_VariableInfo_ValueLabel As ToolStripMenuItem
+End Class
+End Namespace

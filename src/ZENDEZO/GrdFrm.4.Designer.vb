@@ -1,0 +1,59 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class GrdFrm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents descStatCloseButton As RenlevoControls.ButtonNC
+    Friend WithEvents descStatCollapsedCurvedPanel As RenlevoControls.PanelCurvedNC
+    Friend WithEvents descStatOpenButton As RenlevoControls.ButtonNC
+    Friend WithEvents descStatOpenPanel As RenlevoControls.PanelNC
+    Friend WithEvents descStatOptionsButton As RenlevoControls.ButtonOrange
+    Friend WithEvents textBox1 As RenlevoControls.TextBoxNC
+    Friend WithEvents descStatSumList2Item As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents fpsDsContextMenu As System.Windows.Forms.ContextMenuStrip
+    Public WithEvents Context_FPSDS_Undo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents fpsDsRedoItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripSeparator146 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents Context_FPSDS_Copy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents separator148 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents fpsDsRenameItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Context_FPSDS_CopyAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents separator147 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents Menu_Edit_CopyAll As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Context_Edit_CopyAll As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Context_EditVI_CopyAll As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Menu_Edit_CopyAllWithFilter As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Context_Edit_CopyAllWithFilter As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Context_EditVI_Insert As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Context_EditVI_Delete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents separator149 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents Context_FPSDS_Insert As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Context_FPSDS_Delete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents separator151 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents viContextHideTableItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents separator150 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents fpsDsChooseStatisticsItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents fpsDsHideTableItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents fpsDsFormatItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents separator152 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents separator153 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents separator65 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents Menu_File_Merge As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents separator156 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _MnuData_10 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents P_260_DataMerge_1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents separator144 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents dataMatchingMenu As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents P_297_DataMatchOptimal_1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents P_299_DataMatchGreedy_1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents dataMatchSeparator49 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents P_287_DataSim_1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents separator10 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents P_093_DataReport_1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents P_023_DataScreening_2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents grubbsTest1bItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents descStatSumList1Item As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents dataClusterRandMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents clustMeans1Item As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents clustProps1Item As System.Windows.Forms.ToolStripMenuItem
+End Class
+End Namespace

@@ -1,0 +1,10 @@
+Option Strict Off
+Option Explicit On
+
+Namespace ZENDEZO
+Partial Public NotInheritable Class HistogramFrm
+	Inherits System.Windows.Forms.Form
+#Region "Windows Form Designer generated code "
+#End Region
+End Class
+End Namespace

@@ -1,0 +1,61 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class HistogramFrm
+	Inherits System.Windows.Forms.Form
+
+    Friend WithEvents listBoxGroupLegend As System.Windows.Forms.CheckedListBox
+    Friend WithEvents panel5 As RenlevoControls.PanelNC
+    Friend WithEvents label179 As RenlevoControls.LabelNC
+    Friend WithEvents dropDownLegendDispSymGrp As RenlevoControls.ComboBoxNC
+    Friend WithEvents labelNC65 As RenlevoControls.LabelNC
+    Friend WithEvents label180 As RenlevoControls.LabelNC
+    Friend WithEvents spinGLabelSymbolSize As RenlevoControls.SpinBoxNC
+    Friend WithEvents dropDownLegendUseSizeGrp As RenlevoControls.ComboBoxNC
+    Friend WithEvents labelNC41 As RenlevoControls.LabelNC
+    Friend WithEvents headingUnderline39 As RenlevoControls.HeadingUnderline
+    Friend WithEvents panel2 As RenlevoControls.PanelNC
+    Friend WithEvents panelNC72 As RenlevoControls.PanelNC
+    Friend WithEvents label173 As RenlevoControls.LabelNC
+    Friend WithEvents dropDownGLabelColorSource As RenlevoControls.ComboBoxNC
+    Friend WithEvents btnGLabelShift As RenlevoControls.ButtonNC
+    Friend WithEvents btnGLabelFont As RenlevoControls.ButtonNC
+    Friend WithEvents checkLegendShowGroups As RenlevoControls.CheckBoxNC
+    Friend WithEvents headingUnderline38 As RenlevoControls.HeadingUnderline
+    Friend WithEvents tabPage9 As System.Windows.Forms.TabPage
+    Friend WithEvents panelNC75 As RenlevoControls.PanelNC
+    Friend WithEvents panelNC13 As RenlevoControls.PanelNC
+    Friend WithEvents panelNC97 As RenlevoControls.PanelNC
+    Friend WithEvents panelNC100 As RenlevoControls.PanelNC
+    Friend WithEvents dropDownTLabelShowSymbols As RenlevoControls.ComboBoxNC
+    Friend WithEvents label225 As RenlevoControls.LabelNC
+    Friend WithEvents textBoxLegendSeparator As RenlevoControls.TextBoxNC
+    Friend WithEvents label223 As RenlevoControls.LabelNC
+    Friend WithEvents dropDownLegendLabelOrder As RenlevoControls.ComboBoxNC
+    Friend WithEvents label204 As RenlevoControls.LabelNC
+    Friend WithEvents checkShowByGroups As RenlevoControls.CheckBoxNC
+    Friend WithEvents listBoxTrendLines As System.Windows.Forms.CheckedListBox
+    Friend WithEvents panelNC91 As RenlevoControls.PanelNC
+    Friend WithEvents panelNC114 As RenlevoControls.PanelNC
+    Friend WithEvents btnLegendTitleLayoutTrend As RenlevoControls.ButtonNC
+    Friend WithEvents btnLegendTitleFontTrend As RenlevoControls.ButtonNC
+    Friend WithEvents textBoxLegendTitleTrend As RenlevoControls.TextBoxNC
+    Friend WithEvents checkLegendTitleTrend As RenlevoControls.CheckBoxNC
+    Friend WithEvents panelNC142 As RenlevoControls.PanelNC
+    Friend WithEvents spinTLabVSpace As RenlevoControls.SpinBoxNC
+    Friend WithEvents checkLegendVSpaceTrend As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkLegendNewColTrend As RenlevoControls.CheckBoxNC
+    Friend WithEvents panelNC90 As RenlevoControls.PanelNC
+    Friend WithEvents spinTLabelLengthI As RenlevoControls.SpinBoxNC
+    Friend WithEvents panelNC89 As RenlevoControls.PanelNC
+    Friend WithEvents spinTLabelWidthI As RenlevoControls.SpinBoxNC
+    Friend WithEvents panelNC88 As RenlevoControls.PanelNC
+    Friend WithEvents btnTLabelShiftI As RenlevoControls.ButtonNC
+    Friend WithEvents panelNC87 As RenlevoControls.PanelNC
+    Friend WithEvents btnTLabelFontI As RenlevoControls.ButtonNC
+    Friend WithEvents comboTrendLineLabel As RenlevoControls.ComboBoxNC
+    Friend WithEvents label185 As RenlevoControls.LabelNC
+    Friend WithEvents checkTLabelCustomLength As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkTLabelCustomWidth As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkTLabelCustomLayout As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkTLabelCustomFont As RenlevoControls.CheckBoxNC
+End Class
+End Namespace

@@ -1,0 +1,452 @@
+Option Strict Off
+Option Explicit On
+
+Namespace ZENDEZO
+Partial Public Class HistogramFrm
+	Inherits System.Windows.Forms.Form
+	Private Sub HandleLabelButtonClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+		
+		' Starts True so every branch ends in a background redraw unless a case clears it. The
+		' move-up and move-down cases clear it when the row cannot move. The same flag is also
+		' handed to ShiftSelectedItems.
+		Dim Dynamic_Renamed As Boolean = True
+		
+		' While _boolSetting3 is False, clicks change nothing and trigger no redraw.
+		If Not _boolSetting3 Then Exit Sub
+		
+		Dim i, j, m, n, o, r, x, y As Integer
+		Dim l, WhichR, NumSymb As Integer
+		' Routing compares control names. A sender that is not a Button throws
+		' InvalidCastException here. If two controls shared a name, the first matching Case would
+		' win.
+		Dim ButtonName As String = CType(eventSender, Button).Name
+		
+		Select Case ButtonName
+			Case NcButton9.Name
+				' _intSetting3 records which editor was opened. Text-line editors use 101 to 118,
+				' text-button editors 1 to 40, tick marks 201 to 208, axes 217 to 220, formats 230
+				' to 233, and borders and comments 314 to 321.
+				_intSetting3 = 101 : Reporting.LineStyleEditor.EditTextLine(2, 0, Reporting.ResourceStrings.ReadString(47473), _histogram.Labs.Title1(2), _formTypeCode)
+			Case GetButton3.Name
+				_intSetting3 = 102 : Reporting.LineStyleEditor.EditTextLine(2, 0, Reporting.ResourceStrings.ReadString(47510), _histogram.Labs.Title2(2), _formTypeCode)
+			Case GetButton5.Name
+				_intSetting3 = 103 : Reporting.LineStyleEditor.EditTextLine(3, 0, Reporting.ResourceStrings.ReadString(47547), _histogram.Labs.Title1(3), _formTypeCode)
+			Case GetButton14.Name
+				_intSetting3 = 104 : Reporting.LineStyleEditor.EditTextLine(3, 0, Reporting.ResourceStrings.ReadString(47590), _histogram.Labs.Title2(3), _formTypeCode)
+				
+			Case NcButton5.Name
+				_intSetting3 = 105 : Reporting.LineStyleEditor.EditTextLine(0, 1, Reporting.ResourceStrings.ReadString(47633), _histogram.Labs.Title1(0), _formTypeCode)
+			Case NcButton7.Name
+				_intSetting3 = 106 : Reporting.LineStyleEditor.EditTextLine(0, 1, Reporting.ResourceStrings.ReadString(47672), _histogram.Labs.Title2(0), _formTypeCode)
+			Case NcButton3.Name
+				_intSetting3 = 107 : Reporting.LineStyleEditor.EditTextLine(1, 1, Reporting.ResourceStrings.ReadString(47711), _histogram.Labs.Title1(1), _formTypeCode)
+			Case NcButton1.Name
+				_intSetting3 = 108 : Reporting.LineStyleEditor.EditTextLine(1, 1, Reporting.ResourceStrings.ReadString(47752), _histogram.Labs.Title2(1), _formTypeCode)
+				
+			Case GetButton26.Name
+				_intSetting3 = 109 : Reporting.LineStyleEditor.EditTextLine(0, 2, Reporting.ResourceStrings.ReadString(47793), _histogram.Axis(0).Label, _formTypeCode)
+			Case GetButton21.Name
+				_intSetting3 = 110 : Reporting.LineStyleEditor.EditTextLine(1, 2, Reporting.ResourceStrings.ReadString(47838), _histogram.Axis(1).Label, _formTypeCode)
+				
+			Case Button3.Name
+				_intSetting3 = 111 : Reporting.LineStyleEditor.EditTextLine(2, 0, Reporting.ResourceStrings.ReadString(47885), _histogram.Axis(2).Label, _formTypeCode)
+			Case Button1.Name
+				_intSetting3 = 112 : Reporting.LineStyleEditor.EditTextLine(3, 0, Reporting.ResourceStrings.ReadString(47928), _histogram.Axis(3).Label, _formTypeCode)
+				
+			Case Button10.Name
+				_intSetting3 = 113 : Reporting.LineStyleEditor.EditTextLine(0, 13, Reporting.ResourceStrings.ReadString(47977), _histogram.Axis(0).Ref.Label, _formTypeCode)
+			Case Button13.Name
+				_intSetting3 = 114 : Reporting.LineStyleEditor.EditTextLine(1, 13, Reporting.ResourceStrings.ReadString(48032), _histogram.Axis(1).Ref.Label, _formTypeCode)
+			Case GetButton11.Name
+				_intSetting3 = 115 : Reporting.LineStyleEditor.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(48089), _histogram.Axis(2).Ref.Label, _formTypeCode)
+			Case GetButton142.Name
+				_intSetting3 = 116 : Reporting.LineStyleEditor.EditTextLine(3, 3, Reporting.ResourceStrings.ReadString(48142), _histogram.Axis(3).Ref.Label, _formTypeCode)
+				
+			Case GetButtonNc40.Name
+				_intSetting3 = 117 : Reporting.LineStyleEditor.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(48201), _histogram.Legend.Label, _formTypeCode)
+			Case GetButtonNc45.Name
+				_intSetting3 = 118 : Reporting.LineStyleEditor.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(48244), _histogram.Legend.Label2, _formTypeCode)
+				
+			Case NcButton10.Name
+				_intSetting3 = 1
+				Reporting.LineStyleEditor.EditTextButton(NcButton10, _histogram.Labs.Title1(2), Reporting.ResourceStrings.ReadString(48287), _formTypeCode)
+				
+			Case GetButton4.Name
+				_intSetting3 = 2
+				Reporting.LineStyleEditor.EditTextButton(GetButton4, _histogram.Labs.Title2(2), Reporting.ResourceStrings.ReadString(48354), _formTypeCode)
+				
+			Case GetButton62.Name
+				_intSetting3 = 3
+				Reporting.LineStyleEditor.EditTextButton(GetButton62, _histogram.Labs.Title1(3), Reporting.ResourceStrings.ReadString(48421), _formTypeCode)
+				
+			Case GetButton2.Name
+				_intSetting3 = 4
+				Reporting.LineStyleEditor.EditTextButton(GetButton2, _histogram.Labs.Title2(3), Reporting.ResourceStrings.ReadString(48494), _formTypeCode)
+				
+			Case NcButton6.Name
+				_intSetting3 = 5
+				Reporting.LineStyleEditor.EditTextButton(NcButton6, _histogram.Labs.Title1(0), Reporting.ResourceStrings.ReadString(48567), _formTypeCode)
+				
+			Case NcButton8.Name
+				_intSetting3 = 6
+				Reporting.LineStyleEditor.EditTextButton(NcButton8, _histogram.Labs.Title2(0), Reporting.ResourceStrings.ReadString(48636), _formTypeCode)
+				
+			Case NcButton4.Name
+				_intSetting3 = 7
+				Reporting.LineStyleEditor.EditTextButton(NcButton4, _histogram.Labs.Title1(1), Reporting.ResourceStrings.ReadString(48705), _formTypeCode)
+				
+			Case NcButton2.Name
+				_intSetting3 = 8
+				Reporting.LineStyleEditor.EditTextButton(NcButton2, _histogram.Labs.Title2(1), Reporting.ResourceStrings.ReadString(48776), _formTypeCode)
+				
+			Case GetButtonNc42.Name
+				_intSetting3 = 9
+				Reporting.LineStyleEditor.EditTextButton(GetButtonNc42, _histogram.Legend.Label, Reporting.ResourceStrings.ReadString(48847), _formTypeCode)
+				
+			Case GetButtonNc47.Name
+				_intSetting3 = 34
+				Reporting.LineStyleEditor.EditTextButton(GetButtonNc47, _histogram.Legend.Label2, Reporting.ResourceStrings.ReadString(48910), _formTypeCode)
+				
+			Case Button11.Name
+				_intSetting3 = 10
+				Reporting.LineStyleEditor.EditTextButton(Button11, _histogram.Axis(0).Ref.Label, Reporting.ResourceStrings.ReadString(48973), _formTypeCode)
+				
+			Case Button14.Name
+				_intSetting3 = 11
+				Reporting.LineStyleEditor.EditTextButton(Button14, _histogram.Axis(1).Ref.Label, Reporting.ResourceStrings.ReadString(49048), _formTypeCode)
+				
+			Case GetButton12.Name
+				_intSetting3 = 12
+				Reporting.LineStyleEditor.EditTextButton(GetButton12, _histogram.Axis(2).Ref.Label, Reporting.ResourceStrings.ReadString(49125), _formTypeCode)
+				
+			Case GetButton15.Name
+				_intSetting3 = 13
+				Reporting.LineStyleEditor.EditTextButton(GetButton15, _histogram.Axis(3).Ref.Label, Reporting.ResourceStrings.ReadString(49198), _formTypeCode)
+				
+			Case GetButton28.Name
+				_intSetting3 = 14
+				Reporting.LineStyleEditor.EditTextButton(GetButton28, _histogram.Axis(0).Label, Reporting.ResourceStrings.ReadString(49277), _formTypeCode)
+				
+			Case GetButton232.Name
+				_intSetting3 = 15
+				Reporting.LineStyleEditor.EditTextButton(GetButton232, _histogram.Axis(1).Label, Reporting.ResourceStrings.ReadString(49352), _formTypeCode)
+				
+			Case Button4.Name
+				_intSetting3 = 16
+				Reporting.LineStyleEditor.EditTextButton(Button4, _histogram.Axis(2).Label, Reporting.ResourceStrings.ReadString(49429), _formTypeCode)
+				
+			Case Button2.Name
+				_intSetting3 = 17
+				Reporting.LineStyleEditor.EditTextButton(Button2, _histogram.Axis(3).Label, Reporting.ResourceStrings.ReadString(49502), _formTypeCode)
+				
+			Case GetButtonControl30.Name
+				_intSetting3 = 22
+				Reporting.LineStyleEditor.EditTextButton(GetButtonControl30, _histogram.Legend.TLab(0).TxT, Reporting.ResourceStrings.ReadString(206251), _formTypeCode)
+				
+			Case GetButton6.Name
+				_intSetting3 = 23
+				' Checked-list positions are zero-based, while _tLabIndexes is read from index 1.
+				' Position 0 therefore maps through _tLabIndexes(1). With nothing selected,
+				' SelectedIndex is -1 and entry 0 is read.
+				i = _tLabIndexes(GetCheckedListBox1.SelectedIndex + 1)
+				Reporting.LineStyleEditor.EditTextButton(GetButton6, _histogram.Legend.TLab(i).TxT, Reporting.ResourceStrings.ReadString(206346) & _stringArray4(i) & Reporting.ResourceStrings.ReadString(49844), _formTypeCode)
+				
+			Case GetButtonControl28.Name
+				_intSetting3 = 24
+				Reporting.LineStyleEditor.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(206389), _histogram.Legend.TLab(0).TxT, _formTypeCode)
+				
+			Case GetButton52.Name
+				_intSetting3 = 25
+				j = _tLabIndexes(GetCheckedListBox1.SelectedIndex + 1)
+				Reporting.LineStyleEditor.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(206346) & _stringArray4(j) & Reporting.ResourceStrings.ReadString(49903), _histogram.Legend.TLab(j).TxT, _formTypeCode)
+				
+			Case GetButtonNC2.Name
+				_intSetting3 = 26
+				Reporting.LineStyleEditor.EditTextButton(GetButtonNC2, _histogram.Legend.VLab(0).TxT, Reporting.ResourceStrings.ReadString(49932), _formTypeCode)
+				
+			Case GetButtonControl78.Name
+				_intSetting3 = 27
+				' The value-label list maps through _vLabIndexes in the same way. The prompt shows
+				' the mapped index m, not the list position.
+				m = _vLabIndexes(GetCheckedListBoxControl40.SelectedIndex + 1)
+				Reporting.LineStyleEditor.EditTextButton(GetButtonControl78, _histogram.Legend.VLab(m).TxT, Reporting.ResourceStrings.ReadString(50023) & m.ToString & Reporting.ResourceStrings.ReadString(49767), _formTypeCode)
+				
+			Case GetButtonNC1.Name
+				_intSetting3 = 28
+				Reporting.LineStyleEditor.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(50060), _histogram.Legend.VLab(0).TxT, _formTypeCode)
+				
+			Case GetButtonControl74.Name
+				_intSetting3 = 29
+				n = _vLabIndexes(GetCheckedListBoxControl40.SelectedIndex + 1)
+				Reporting.LineStyleEditor.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(50023) & n.ToString & Reporting.ResourceStrings.ReadString(49740), _histogram.Legend.VLab(n).TxT, _formTypeCode)
+				
+			Case GetButton42.Name
+				_intSetting3 = 37
+				o = _tLabIndexes(GetCheckedListBox1.SelectedIndex + 1)
+				Reporting.LineStyleEditor.EditTextButton(GetButton42, _histogram.Legend.TLab(o).Title, Reporting.ResourceStrings.ReadString(50430), _formTypeCode)
+				
+			Case GetButton32.Name
+				_intSetting3 = 38
+				r = _tLabIndexes(GetCheckedListBox1.SelectedIndex + 1)
+				Reporting.LineStyleEditor.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(206454) & r.ToString & Reporting.ResourceStrings.ReadString(50403), _histogram.Legend.TLab(r).Title, _formTypeCode)
+				
+			Case GetButtonControl48.Name
+				_intSetting3 = 39
+				x = _vLabIndexes(GetCheckedListBoxControl40.SelectedIndex + 1)
+				Reporting.LineStyleEditor.EditTextButton(GetButtonControl48, _histogram.Legend.VLab(x).Title, Reporting.ResourceStrings.ReadString(50526), _formTypeCode)
+				
+			Case GetButtonControl46.Name
+				_intSetting3 = 40
+				y = _vLabIndexes(GetCheckedListBoxControl40.SelectedIndex + 1)
+				Reporting.LineStyleEditor.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(50619) & y.ToString & Reporting.ResourceStrings.ReadString(50403), _histogram.Legend.VLab(y).Title, _formTypeCode)
+				
+			Case GetButton01.Name
+				_intSetting3 = 201
+				Reporting.LineStyleEditor.EditTickmarks(0, GetButton01, _histogram.Axis(0).Line, _histogram.Axis(0).TickMajor, Reporting.ResourceStrings.ReadString(50646), 0, _formTypeCode)
+				
+			Case Button8.Name
+				_intSetting3 = 202
+				Reporting.LineStyleEditor.EditTickmarks(0, Button8, _histogram.Axis(0).Line, _histogram.Axis(0).TickMinor, Reporting.ResourceStrings.ReadString(50695), 0, _formTypeCode)
+				
+			Case Button12.Name
+				_intSetting3 = 203
+				Reporting.LineStyleEditor.EditTickmarks(0, Button12, _histogram.Axis(1).Line, _histogram.Axis(1).TickMajor, Reporting.ResourceStrings.ReadString(50744), 0, _formTypeCode)
+				
+			Case Button6.Name
+				_intSetting3 = 204
+				Reporting.LineStyleEditor.EditTickmarks(0, Button6, _histogram.Axis(1).Line, _histogram.Axis(1).TickMinor, Reporting.ResourceStrings.ReadString(50795), 0, _formTypeCode)
+				
+			Case GetButton13.Name
+				_intSetting3 = 205
+				Reporting.LineStyleEditor.EditTickmarks(0, GetButton13, _histogram.Axis(2).Line, _histogram.Axis(2).TickMajor, Reporting.ResourceStrings.ReadString(50846), 1, _formTypeCode)
+				
+			Case GetButton9.Name
+				_intSetting3 = 206
+				Reporting.LineStyleEditor.EditTickmarks(0, GetButton9, _histogram.Axis(2).Line, _histogram.Axis(2).TickMinor, Reporting.ResourceStrings.ReadString(50893), 1, _formTypeCode)
+				
+			Case GetButton16.Name
+				_intSetting3 = 207
+				Reporting.LineStyleEditor.EditTickmarks(0, GetButton16, _histogram.Axis(3).Line, _histogram.Axis(3).TickMajor, Reporting.ResourceStrings.ReadString(50940), 1, _formTypeCode)
+				
+			Case GetButton8.Name
+				_intSetting3 = 208
+				Reporting.LineStyleEditor.EditTickmarks(0, GetButton8, _histogram.Axis(3).Line, _histogram.Axis(3).TickMinor, Reporting.ResourceStrings.ReadString(50993), 1, _formTypeCode)
+				
+			' Either button opens one editor that covers axes 2 and 3 together.
+			Case GetButton10.Name, GetButton7.Name
+				_intSetting3 = 217
+				Reporting.HistogramAxis.ShowAxisEditor(_histogram.Axis(2), _histogram.Axis(3), _histogram.HP, _hasAxis23Major, _hasAxis23Minor, Reporting.ResourceStrings.ReadString(51398), _formTypeCode)
+				
+			Case Button9.Name, Button7.Name
+				_intSetting3 = 218
+				Reporting.LineStyleEditor.EditAxisPair(_histogram.Axis(0), _histogram.Axis(1), _hasAxis01Major, _hasAxis01Minor, Reporting.ResourceStrings.ReadString(51463), _formTypeCode, False)
+				
+			Case Button5.Name
+				_intSetting3 = 219
+				Reporting.PlotFormFactory.ShowAxisExtendDialog(_histogram.Meta, Reporting.ResourceStrings.ReadString(51528), _formTypeCode)
+				
+			' Opens the same dialog as Button5 but records 220 instead of 219.
+			Case GetButton38.Name
+				_intSetting3 = 220
+				Reporting.PlotFormFactory.ShowAxisExtendDialog(_histogram.Meta, Reporting.ResourceStrings.ReadString(51528), _formTypeCode)
+				
+			Case GetLeftRefLabFormat.Name
+				_intSetting3 = 230
+				Reporting.LineStyleEditor.EditNumberFormat(Reporting.ResourceStrings.ReadString(51553), _histogram.Axis(0).Ref.Format, _formTypeCode)
+				
+			Case GetRightRefLabFormat.Name
+				_intSetting3 = 231
+				Reporting.LineStyleEditor.EditNumberFormat(Reporting.ResourceStrings.ReadString(51586), _histogram.Axis(1).Ref.Format, _formTypeCode)
+				
+			Case GetTopRefLabFormat.Name
+				_intSetting3 = 232
+				Reporting.LineStyleEditor.EditNumberFormat(Reporting.ResourceStrings.ReadString(51621), _histogram.Axis(2).Ref.Format, _formTypeCode)
+				
+			Case GetBottomRefLabFormat.Name
+				_intSetting3 = 233
+				Reporting.LineStyleEditor.EditNumberFormat(Reporting.ResourceStrings.ReadString(51652), _histogram.Axis(3).Ref.Format, _formTypeCode)
+				
+			Case GetButton22.Name
+				_intSetting3 = 314
+				' WhoOpenedMe is reset to 0 before each border editor opened from this window.
+				_histogram.BorderBoxHort.WhoOpenedMe = 0
+				Reporting.PlotRenderer3.EditBorderBoxPlot(Reporting.ResourceStrings.ReadString(51720), GetButton22, _histogram.BorderBoxHort, _formTypeCode)
+				
+			Case GetButton20.Name
+				_intSetting3 = 316
+				_histogram.BorderDotHort.WhoOpenedMe = 0
+				Reporting.PlotRenderer3.EditBorderDotPlot(Reporting.ResourceStrings.ReadString(51782), GetButton20, _histogram.BorderDotHort, _formTypeCode)
+				
+			Case GetButton06.Name
+				_intSetting3 = 321
+				Reporting.LineStyleEditor.EditTextButton(GetButton06, _histogram.Labs.Comments(GetCheckedListBox2.SelectedIndex + 1), Reporting.ResourceStrings.ReadString(206505), _formTypeCode)
+				
+			Case GetButtonNC4.Name
+				' The line array is used from index 1 to NumLines, so the count is raised before
+				' ReDim Preserve grows the array to the new upper bound.
+				_histogram.NumLines = _histogram.NumLines + 1
+				ReDim Preserve _histogram.Line(_histogram.NumLines)
+				With _histogram.Line(_histogram.NumLines)
+					.Active = 1
+					' A new line spans the current reference range of axis 2 horizontally and axis
+					' 0 vertically. The ranges are stored as strings.
+					.X1 = CStr(_histogram.Axis(2).Ref.Minimum)
+					.X2 = CStr(_histogram.Axis(2).Ref.Maximum)
+					.Y1 = CStr(_histogram.Axis(0).Ref.Minimum)
+					.Y2 = CStr(_histogram.Axis(0).Ref.Maximum)
+					' The new line takes its style from the previous last line. That means a line
+					' must already exist at NumLines - 1.
+					.Line = CType(_histogram.Line(_histogram.NumLines - 1).Line.Clone(), Reporting.LegendStructures.LineGroupsStructure)
+				End With
+				
+				' VLab is about to be re-dimensioned without Preserve, which empties it, so every
+				' current legend entry is first cloned into this snapshot. VLabsTemp(N) has N + 1
+				' slots, matching VLab's 0 to NumVLab range.
+				Dim VLabsTemp(_histogram.Legend.NumVLab) As Reporting.LegendStructures.LegendGroupType
+				Dim ScreenRows As Integer
+				For CountJ As Integer = 0 To _histogram.Legend.NumVLab
+					VLabsTemp(CountJ) = CType(_histogram.Legend.VLab(CountJ).Clone(), Reporting.LegendStructures.LegendGroupType)
+				Next CountJ
+				
+				' The legend always holds one value entry per line, followed by the extra-line
+				' entries. For example, NumLines 4 (after the add) and NumExtraLines 2 give
+				' NumVLab 6.
+				_histogram.Legend.NumVLab = _histogram.NumLines + _histogram.NumExtraLines
+				ReDim _histogram.Legend.VLab(_histogram.Legend.NumVLab)
+				
+				ScreenRows = 0
+				' Entries below the new line index are restored from the snapshot, and the slot at
+				' the new NumLines gets a freshly configured group. With NumLines 4, entries 0 to
+				' 3 are copied and entry 4 is configured.
+				For CountJ As Integer = 0 To _histogram.NumLines
+					If CountJ < _histogram.NumLines Then
+						_histogram.Legend.VLab(CountJ) = CType(VLabsTemp(CountJ).Clone(), Reporting.LegendStructures.LegendGroupType)
+					Else
+						Reporting.PlotRenderer3.ConfigureLegendGroup(3, _histogram.NumLines, _histogram.Legend.VLab(CountJ))
+					End If
+					
+					ScreenRows = ScreenRows + 1
+				Next
+				
+				' Extra-line entries move up one slot to make room. With NumLines 4, old entries 4
+				' and 5 become VLab(5) and VLab(6).
+				For CountJ As Integer = 1 To _histogram.NumExtraLines
+					_histogram.Legend.VLab(CountJ + _histogram.NumLines) = CType(VLabsTemp(CountJ + _histogram.NumLines - 1).Clone(), Reporting.LegendStructures.LegendGroupType)
+				Next CountJ
+				
+				
+				' The lists are zero-based while the arrays start at 1, so NumLines - 1 is the
+				' list position of the newly added last line.
+				PopulateLineList(_histogram.NumLines - 1)
+				PopulateLegendList2(_histogram.NumLines - 1)
+				
+			Case GetButtonNC3.Name
+				l = GetCheckedListBox12.SelectedIndex + 1
+				If _histogram.NumLines > 1 And l >= 0 Then
+					' The same index is removed from both Line and the legend VLab array so the
+					' two stay aligned. The NumLines > 1 test keeps at least one line.
+					Reporting.PlotFormFactory.RemoveArrayItem(_histogram.NumLines, l, _histogram.Line)
+					Reporting.PlotFormFactory.RemoveArrayItem(_histogram.Legend.NumVLab, l, _histogram.Legend.VLab)
+					PopulateLineList(_histogram.NumLines - 1)
+					PopulateLegendList2(_histogram.NumLines - 1)
+				End If
+				
+			Case GetButtonNC6.Name
+				_histogram.Labs.NumComments = _histogram.Labs.NumComments + 1
+				ReDim Preserve _histogram.Labs.Comments(_histogram.Labs.NumComments)
+				' The new comment copies the previous last comment, then has its offset, rotation
+				' and location cleared for the current LayType only. Other layouts keep the copied
+				' values.
+				_histogram.Labs.Comments(_histogram.Labs.NumComments) = CType(_histogram.Labs.Comments(_histogram.Labs.NumComments - 1).Clone(), Reporting.LegendStructures.TextLineStructure)
+				With _histogram.Labs.Comments(_histogram.Labs.NumComments)
+					.Active = 1
+					.ShiftV(.LayType) = 0
+					.ShiftH(.LayType) = 0
+					.Rotation(.LayType) = 0
+					.LocationV(.LayType) = ""
+					.LocationH(.LayType) = ""
+					' The default text is numbered by the new count. For example, adding to 3
+					' comments produces a text ending in 4.
+					.Text = Reporting.ResourceStrings.ReadString(54920) & _histogram.Labs.NumComments.ToString
+					
+					PopulateCommentList(_histogram.Labs.NumComments - 1)
+					
+				End With
+				
+			Case GetButtonNC5.Name
+				WhichR = GetCheckedListBox2.SelectedIndex + 1
+				' At least one comment is always kept.
+				If _histogram.Labs.NumComments > 1 And WhichR >= 0 Then
+					Reporting.PlotFormFactory.RemoveArrayItem(_histogram.Labs.NumComments, WhichR, _histogram.Labs.Comments)
+					PopulateCommentList(WhichR - 1)
+				End If
+				
+			Case GetButton302.Name
+				WhichR = GetCheckedListBox55.SelectedIndex + 1
+				' Row 1 is already at the top and 0 means nothing is selected. Neither case moves
+				' anything, so the redraw is skipped.
+				Select Case WhichR
+					Case 0, 1
+						Dynamic_Renamed = False
+					Case Else
+						' Moves the row up one place. For example, SelectedIndex 2 gives WhichR 3,
+						' which swaps GroupOrder(3) with GroupOrder(2) and passes 1, the
+						' zero-based position the row now occupies.
+						Reporting.SpecialFunctions.Swap(_histogram.Legend.GroupOrder(WhichR), _histogram.Legend.GroupOrder(WhichR - 1)) 'swap
+						ReservedIndexHandler(WhichR - 2)
+				End Select
+				
+			Case GetButton29.Name
+				NumSymb = _histogram.NumSyms
+				WhichR = GetCheckedListBox55.SelectedIndex + 1
+				
+				Select Case WhichR
+					' The last group (WhichR = NumSyms) cannot move down, so the redraw is
+					' skipped.
+					Case NumSymb
+						Dynamic_Renamed = False
+					Case Else
+						' Moves the row down one place. For example, SelectedIndex 2 gives WhichR
+						' 3, which swaps with GroupOrder(4) and passes 3, the zero-based position
+						' of row 4.
+						Reporting.SpecialFunctions.Swap(_histogram.Legend.GroupOrder(WhichR), _histogram.Legend.GroupOrder(WhichR + 1)) 'swap
+						ReservedIndexHandler(WhichR)
+				End Select
+				
+			Case GetButton262.Name
+				' Each horizontal border order is moved with a count of 1. The first argument
+				' distinguishes the two buttons.
+				Reporting.PlotRenderer3.ShiftSelectedItems(0, 1, _histogram.BorderOrderHort, GetListBox27, Dynamic_Renamed)
+			Case GetButton242.Name
+				Reporting.PlotRenderer3.ShiftSelectedItems(1, 1, _histogram.BorderOrderHort, GetListBox27, Dynamic_Renamed)
+				
+			Case GetButton24.Name
+				Reporting.PlotRenderer3.ShiftSelectedItems(0, _histogram.Legend.NumEntryOrder, _histogram.Legend.EntryOrder, GetListBox, Dynamic_Renamed)
+			Case GetButton1.Name
+				Reporting.PlotRenderer3.ShiftSelectedItems(1, _histogram.Legend.NumEntryOrder, _histogram.Legend.EntryOrder, GetListBox, Dynamic_Renamed)
+				
+			Case GetButton23.Name
+				Reporting.PlotRenderer3.ShiftSelectedItems(0, _histogram.NumOrder, _histogram.Order, GetListBox24, Dynamic_Renamed)
+			Case GetButton222.Name
+				Reporting.PlotRenderer3.ShiftSelectedItems(1, _histogram.NumOrder, _histogram.Order, GetListBox24, Dynamic_Renamed)
+				
+			Case GetButton19.Name
+				Reporting.PlotRenderer3.ShiftSelectedItems(2, _histogram.NumOrder, _histogram.Order, GetListBox24, Dynamic_Renamed)
+			Case GetButton18.Name
+				Reporting.PlotRenderer3.ShiftSelectedItems(3, _histogram.NumOrder, _histogram.Order, GetListBox24, Dynamic_Renamed)
+				
+			Case GetButton30.Name
+				' This only flags the groups as changed. _intSetting3 is left as it was, and the
+				' redraw still runs.
+				_exGroupsChanged = 1
+			Case Else
+				' An unmatched button clears _intSetting3 but still triggers a redraw.
+				_intSetting3 = 0
+		End Select
+		
+		' Runs after every handled click unless a case set the flag to False.
+		If Dynamic_Renamed Then StartBackgroundRedraw()
+		
+	End Sub
+End Class
+End Namespace

@@ -1,0 +1,411 @@
+Imports RenlevoControls
+Imports Reporting
+
+Namespace ZENDEZO
+Partial Public NotInheritable Class KMPlotFrm
+    Inherits Form
+
+    ''' <summary>
+    ''' Applies a symbol from the split button's menu to the data symbol or to the extra symbol of
+    ''' the selected group, then redraws.
+    ''' </summary>
+    Private Sub OnSymbolButtonClick(d As Object, e As EventArgs)
+        Dim MB As SplitButton = CType(d, SplitButton)
+        ' The menu position is 0-based and symbol indexes are 1-based, so the first entry loads
+        ' symbol 1.
+        Dim LoopC As Integer = MB.SelectedIndex + 1
+        Dim Gr As Integer
+        Select Case (MB.Name)
+            Case GetSplitButton22().Name
+                ' The data symbol is always Group(1). Only the extra symbols follow the group
+                ' chosen in the list.
+                AxisHelper.LoadSymbolStructureByIndex(LoopC, Plot.DataSymbols.Group(1))
+                ' The image is redrawn after the symbol changes so the button shows the new
+                ' symbol.
+                PlotFormFactory.DrawSymbolImage(3, Plot.DataSymbols.Group(1), GetSplitButton22().Image)
+            Case GetSplitButton13().Name
+                ' Gr is 0 when no group is selected.
+                Gr = GetCheckedList6().SelectedIndex + 1
+                AxisHelper.LoadSymbolStructureByIndex(LoopC, Plot.ExtraSymbols.Group(Gr))
+                PlotFormFactory.DrawSymbolImage(3, Plot.ExtraSymbols.Group(Gr), GetSplitButton13().Image)
+        End Select
+        StartBackgroundRedraw()
+    End Sub
+
+    ''' <summary>
+    ''' Opens the symbol editor for the same target as OnSymbolButtonClick, then refreshes the
+    ''' button image and redraws.
+    ''' </summary>
+    Private Sub OnSymbolPicked(d As Object, e As EventArgs)
+        Dim MB As SplitButton = CType(d, SplitButton)
+        Dim Gr As Integer
+        Select Case (MB.Name)
+            Case GetSplitButton22().Name
+                _indexB = 594
+                PlotRenderer3.EditSymbol(Plot.DataSymbols.Group(1), StringTable.ReadString(221143), FormType)
+                PlotFormFactory.DrawSymbolImage(3, Plot.DataSymbols.Group(1), GetSplitButton22().Image)
+            Case GetSplitButton13().Name
+                Gr = GetCheckedList6().SelectedIndex + 1
+                _indexB = 46
+                _plotCountA = Gr
+                PlotRenderer3.EditSymbol(Plot.ExtraSymbols.Group(Gr), StringTable.ReadString(56079) + Gr.ToString, FormType)
+                PlotFormFactory.DrawSymbolImage(3, Plot.ExtraSymbols.Group(Gr), GetSplitButton13().Image)
+        End Select
+        StartBackgroundRedraw()
+    End Sub
+
+    Private Sub OnSplitButtonPressed(d As Object, e As EventArgs)
+        Dim MB As SplitButton = CType(d, SplitButton)
+        PlotRenderer3.LoadExtendedButtons(MB)
+    End Sub
+
+    Private Sub OnMenuItemValueSelected(d As Object, e As EventArgs)
+        Dim MI As ToolStripMenuItem = CType(d, ToolStripMenuItem)
+        Dim MB As ContextMenuStrip = CType(MI.Owner, ContextMenuStrip)
+        Dim UD As NumericUpDown = CType(MB.SourceControl, NumericUpDown)
+        ' The item text must convert with CInt and the menu must have been opened from a
+        ' NumericUpDown, or the cast throws. A value outside the box's Minimum and Maximum also
+        ' throws.
+        UD.Value = CInt(MI.Text)
+    End Sub
+
+    ''' <summary>
+    ''' Same rules as OnMenuItemValueSelected.
+    ''' </summary>
+    Private Sub OnMenuItemValueChosen(d As Object, e As EventArgs)
+        Dim MI As ToolStripMenuItem = CType(d, ToolStripMenuItem)
+        Dim MB As ContextMenuStrip = CType(MI.Owner, ContextMenuStrip)
+        Dim UD As NumericUpDown = CType(MB.SourceControl, NumericUpDown)
+        UD.Value = CInt(MI.Text)
+    End Sub
+
+    Private Sub OnLegendGroupCheckChanged(d As Object, e As EventArgs)
+        ' While _isFlagF is set, the check state is neither stored nor shown.
+        If Not (_isFlagF) Then
+            Dim P As Integer
+            Dim Bl As Boolean
+
+            ' GroupOrder maps a list row to a group number. If GroupOrder(1) = 3, the first row
+            ' edits GLab(3). The list index is 0-based and the plot arrays are 1-based.
+            P = Plot.Legend.GroupOrder(GetCheckedList4().SelectedIndex + 1)
+            ' This needs a selected row. With SelectedIndex -1, GetItemChecked throws
+            ' ArgumentOutOfRangeException.
+            Bl = GetCheckedList4().GetItemChecked(GetCheckedList4().SelectedIndex)
+            With Plot.Legend.GLab(P)
+                If Not (Bl) Then
+                    .Show = 0
+                    PanelSlot10().Enabled = False
+                Else
+                    .Show = 1
+                    PanelSlot10().Enabled = True
+                End If
+                ' Any non-zero flag shows as checked, but Show is written back only as 0 or 1.
+                ' Assigning Checked raises CheckedChanged when the value differs.
+                If .CustomFont = 0 Then
+                    GetCheckBox24().Checked = False
+                Else
+                    GetCheckBox24().Checked = True
+                End If
+                If .CustomLabel = 0 Then
+                    GetCheckBox15().Checked = False
+                Else
+                    GetCheckBox15().Checked = True
+                End If
+                If .CustomLayout = 0 Then
+                    GetCheckBox34().Checked = False
+                Else
+                    GetCheckBox34().Checked = True
+                End If
+                If .CustomTitle = 0 Then
+                    GetCheckBox9().Checked = False
+                Else
+                    GetCheckBox9().Checked = True
+                End If
+                If .CustomWidth = 0 Then
+                    GetCheckBox51().Checked = False
+                Else
+                    GetCheckBox51().Checked = True
+                End If
+                If .CustomLength = 0 Then
+                    GetCheckBox53().Checked = False
+                Else
+                    GetCheckBox53().Checked = True
+                End If
+                If .NewColumn = 0 Then
+                    GetCheckBox13().Checked = False
+                Else
+                    GetCheckBox13().Checked = True
+                End If
+                If .ShowVertSpace = 0 Then
+                    GetCheckBox5().Checked = False
+                Else
+                    GetCheckBox5().Checked = True
+                End If
+                GetTextBox32().Text = .TxT.Text
+                GetTextBox22().Text = .Title.Text
+                ' NumericUpDown.Value throws if the stored value is outside the box's Minimum and
+                ' Maximum.
+                GetSpinBox50().Value = .Width
+                GetSpinBox52().Value = .Length
+                GetSpinBox1().Value = .VerticalSpace
+            End With
+        End If
+    End Sub
+
+    Private Sub OnLineListItemChecked(d As Object, e As EventArgs)
+        Dim LoopC As Integer
+        Dim Bl As Boolean
+        Dim LineSplit As SplitButton
+
+        LoopC = GetCheckedList5().SelectedIndex
+        Bl = GetCheckedList5().GetItemChecked(LoopC)
+        ' Line rows map straight to Plot.Line without an order table, so row 0 is Line(1).
+        With Plot.Line(LoopC + 1)
+            If Not (Bl) Then
+                .Active = 0
+                GetPanelSlot56().Enabled = False
+            Else
+                .Active = 1
+                GetPanelSlot56().Enabled = True
+            End If
+            GetTextBoxSlot70().Text = .X1
+            GetTextBoxSlot62().Text = .X2
+            GetTextBoxSlot66().Text = .Y1
+            GetTextBoxSlot58().Text = .Y2
+            ' The button is fetched, redrawn with the line style, then stored back through the
+            ' setter.
+            LineSplit = GetSplitButtonSlot72()
+            PlotRenderer3.DrawLinePreview(0, LineSplit, .Line)
+            SetSplitButtonSlot73(LineSplit)
+        End With
+    End Sub
+
+    Private Sub OnCommentSelectionChanged(d As Object, e As EventArgs)
+        ' SelectedIndex is -1 when no comment is selected, and the refresh is skipped then.
+        If GetCheckedList7().SelectedIndex > -1 Then
+            Dim Comm As Integer
+            With Plot.Labs
+                Comm = GetCheckedList7().SelectedIndex + 1
+                ' Active only sets the panel here and is not changed.
+                If .Comments(Comm).Active = 0 Then
+                    GetPanelSlot94().Enabled = False
+                Else
+                    GetPanelSlot94().Enabled = True
+                End If
+                GetTextBoxSlot98().Text = .Comments(Comm).Text
+                ' Location, rotation and shifts are kept per layout type, so the boxes show the
+                ' values for the comment's current LayType.
+                GetTextBoxSlot102().Text = .Comments(Comm).LocationV(.Comments(Comm).LayType)
+                GetTextBoxSlot100().Text = .Comments(Comm).LocationH(.Comments(Comm).LayType)
+                GetSpinBoxSlot104().Value = .Comments(Comm).Rotation(.Comments(Comm).LayType)
+                GetSpinBoxSlot108().Value = .Comments(Comm).ShiftV(.Comments(Comm).LayType)
+                GetSpinBox22().Value = .Comments(Comm).ShiftH(.Comments(Comm).LayType)
+                StartBackgroundRedraw()
+            End With
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Refreshes the title-label controls for the selected row and stores its checked state in
+    ''' TLab.Show.
+    ''' </summary>
+    Private Sub RefreshLegendControls(d As Object, e As EventArgs)
+        Dim Bl As Boolean
+        Dim LoopG As Integer
+        Dim StrTitle(3) As String
+        Dim LoopC As Integer
+        Dim TitleCombo As ComboBox
+
+        StrTitle(0) = _textD + StringTable.ReadString(221172) + _textD + StringTable.ReadString(221221) + _textD + StringTable.ReadString(221260) + _textD + StringTable.ReadString(221283)
+        StrTitle(1) = _secondaryWrapperMarkup + StringTable.ReadString(221378) + _secondaryWrapperMarkup + StringTable.ReadString(221391)
+        StrTitle(2) = _secondaryWrapperMarkup + StringTable.ReadString(221448) + _secondaryWrapperMarkup + StringTable.ReadString(221487) + _secondaryWrapperMarkup + StringTable.ReadString(221516) + _secondaryWrapperMarkup + StringTable.ReadString(221529)
+
+        ' _groupIndexMap is read 1-based by list position. A value of 0 or less means Show and the
+        ' controls stay unchanged and no redraw starts.
+        LoopG = _groupIndexMap(GetCheckedList1().SelectedIndex + 1)
+        Bl = GetCheckedList1().GetItemChecked(GetCheckedList1().SelectedIndex)
+        If LoopG > 0 Then
+            TitleCombo = ComboBoxSlot03()
+            ' LoopG selects one of three delimited title lists, so it must be 1 to 3. StrTitle(3)
+            ' exists but is never filled.
+            ChartHelpers.FillComboFromDelimited(TitleCombo, StrTitle(LoopG - 1))
+            ' The filled combo is stored back through the setter, which needs it to be a
+            ' ComboBoxNC at run time or the cast throws.
+            ComboBoxSlot03(CType(TitleCombo, ComboBoxNC))
+            LoopC = LoopG
+            With Plot.Legend.TLab(LoopC)
+                If Not (Bl) Then
+                    .Show = 0
+                    PanelSlot09().Enabled = False
+                    GetPanel32().Enabled = False
+                Else
+                    .Show = 1
+                    PanelSlot09().Enabled = True
+                    GetPanel32().Enabled = True
+                End If
+                If .ShowByGroups = 0 Then
+                    GetCheckBox1().Checked = False
+                Else
+                    GetCheckBox1().Checked = True
+                End If
+                If .CustomFont = 0 Then
+                    GetCheckBox55().Checked = False
+                Else
+                    GetCheckBox55().Checked = True
+                End If
+                If .CustomLayout = 0 Then
+                    GetCheckBox45().Checked = False
+                Else
+                    GetCheckBox45().Checked = True
+                End If
+                If .CustomTitle = 0 Then
+                    GetCheckBox102().Checked = False
+                Else
+                    GetCheckBox102().Checked = True
+                End If
+                If .CustomWidth = 0 Then
+                    GetCheckBox72().Checked = False
+                Else
+                    GetCheckBox72().Checked = True
+                End If
+                If .CustomLength = 0 Then
+                    GetCheckBox64().Checked = False
+                Else
+                    GetCheckBox64().Checked = True
+                End If
+                ' LabelOrder must be -1 or a valid item index of the combo, or the assignment
+                ' throws.
+                GetComboBox62().SelectedIndex = .LabelOrder
+                GetTextBox12().Text = .CombiningText
+                If .NewColumn = 0 Then
+                    GetCheckBox44().Checked = False
+                Else
+                    GetCheckBox44().Checked = True
+                End If
+                If .ShowVertSpace = 0 Then
+                    GetCheckBox62().Checked = False
+                Else
+                    GetCheckBox62().Checked = True
+                End If
+                GetTextBox3().Text = .Title.Text
+                ' This is set after the refill, so the box ends up showing the stored label text.
+                ComboBoxSlot03().Text = .TxT.Text
+                GetSpinBox43().Value = .Width
+                GetSpinBox5().Value = .Length
+                GetSpinBox23().Value = .VerticalSpace
+            End With
+            StartBackgroundRedraw()
+        End If
+    End Sub
+
+    Private Sub OnAtRiskGroupChecked(d As Object, e As EventArgs)
+        If Not (_isFlagF) Then
+            Dim LoopG As Integer
+            Dim Bl As Boolean
+
+            ' This uses the same 1-based row-to-group mapping as the legend. The group number
+            ' indexes both GLab and GValues.
+            LoopG = Plot.AtRiskTable.Table.GroupOrder(GetCheckedListBoxSlot07().SelectedIndex + 1)
+            Bl = GetCheckedListBoxSlot07().GetItemChecked(GetCheckedListBoxSlot07().SelectedIndex)
+            With Plot.AtRiskTable.Table.GLab(LoopG)
+                If Not (Bl) Then
+                    .Show = 0
+                    get_Panel82().Enabled = False
+                Else
+                    .Show = 1
+                    get_Panel82().Enabled = True
+                End If
+                If .CustomFont = 0 Then
+                    GetCheckBoxSlot05().Checked = False
+                Else
+                    GetCheckBoxSlot05().Checked = True
+                End If
+                If .CustomLabel = 0 Then
+                    GetCheckBoxSlot03().Checked = False
+                Else
+                    GetCheckBoxSlot03().Checked = True
+                End If
+                If .CustomLayout = 0 Then
+                    GetCheckBoxSlot04().Checked = False
+                Else
+                    GetCheckBoxSlot04().Checked = True
+                End If
+                GetTextBoxSlot02().Text = .TxT.Text
+            End With
+            With Plot.AtRiskTable.GValues(LoopG)
+                If .CustomLayout = 0 Then
+                    GetCheckBoxSlot15().Checked = False
+                Else
+                    GetCheckBoxSlot15().Checked = True
+                End If
+            End With
+        End If
+    End Sub
+
+    Private Sub OnVerticalLabelChecked(d As Object, e As EventArgs)
+        Dim LoopC As Integer
+        Dim LoopG As Integer
+        Dim Bl As Boolean
+
+        LoopC = GetCheckedList3().SelectedIndex
+        Bl = GetCheckedList3().GetItemChecked(LoopC)
+
+        ' _vLabOrder is 1-based by list position. The check below keeps VLab reads within 1 to
+        ' NumVLab, and any other value leaves the controls as they were.
+        LoopG = _vLabOrder(LoopC + 1)
+
+        If LoopG <= Plot.Legend.NumVLab And LoopG > 0 Then
+            With Plot.Legend.VLab(LoopG)
+                ' The panel follows the stored Show value, and this handler does not write the
+                ' check state into Show.
+                If .Show = 0 Then
+                    PanelSlot24().Enabled = False
+                Else
+                    PanelSlot24().Enabled = True
+                End If
+                If .CustomFont = 0 Then
+                    CheckBoxSlot33().Checked = False
+                Else
+                    CheckBoxSlot33().Checked = True
+                End If
+                If .CustomLayout = 0 Then
+                    CheckBoxSlot32().Checked = False
+                Else
+                    CheckBoxSlot32().Checked = True
+                End If
+                If .CustomTitle = 0 Then
+                    GetCheckBox112().Checked = False
+                Else
+                    GetCheckBox112().Checked = True
+                End If
+                If .CustomWidth = 0 Then
+                    CheckBoxSlot31().Checked = False
+                Else
+                    CheckBoxSlot31().Checked = True
+                End If
+                If .CustomLength = 0 Then
+                    CheckBoxSlot30().Checked = False
+                Else
+                    CheckBoxSlot30().Checked = True
+                End If
+                If .NewColumn = 0 Then
+                    GetCheckBox33().Checked = False
+                Else
+                    GetCheckBox33().Checked = True
+                End If
+                If .ShowVertSpace = 0 Then
+                    GetCheckBox7().Checked = False
+                Else
+                    GetCheckBox7().Checked = True
+                End If
+                TextBoxSlot54().Text = .TxT.Text
+                GetTextBox4().Text = .Title.Text
+                SpinBoxSlot26().Value = .Width
+                SpinBoxSlot25().Value = .Length
+                GetSpinBox33().Value = .VerticalSpace
+            End With
+        End If
+    End Sub
+
+End Class
+End Namespace

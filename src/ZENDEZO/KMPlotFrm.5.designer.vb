@@ -1,0 +1,60 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class KMPlotFrm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btnAtRiskTableGLabelFontI As RenlevoControls.ButtonNC
+    Friend WithEvents textBoxAtRiskTableGLabelText As RenlevoControls.TextBoxNC
+    Friend WithEvents checkAtRiskTableGLabelCustomLabel As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkAtRiskTableGLabelCustomLayout As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkAtRiskTableGLabelCustomFont As RenlevoControls.CheckBoxNC
+    Friend WithEvents headingUnderline48 As RenlevoControls.HeadingUnderline
+    Friend WithEvents listBoxGroupAtRiskTable As System.Windows.Forms.CheckedListBox
+    Friend WithEvents panelNc86 As RenlevoControls.PanelNC
+    Friend WithEvents labelNc100 As RenlevoControls.LabelNC
+    Friend WithEvents dropDownAtRiskTableGLabelColorSource As RenlevoControls.ComboBoxNC
+    Friend WithEvents btnAtRiskTableGLabelShift As RenlevoControls.ButtonNC
+    Friend WithEvents btnAtRiskTableGLabelFont As RenlevoControls.ButtonNC
+    Friend WithEvents headingUnderline53 As RenlevoControls.HeadingUnderline
+    Friend WithEvents btnAtRiskTableGValueShiftI As RenlevoControls.ButtonNC
+    Friend WithEvents checkAtRiskTableGValueCustomLayout As RenlevoControls.CheckBoxNC
+    Friend WithEvents labelNc90 As RenlevoControls.LabelNC
+    Friend WithEvents btnAtRiskTableGValueShift As RenlevoControls.ButtonNC
+    Friend WithEvents labelNc79 As RenlevoControls.LabelNC
+    Friend WithEvents labelNc71 As RenlevoControls.LabelNC
+    Friend WithEvents spinAtRiskTableGroupIndent As RenlevoControls.SpinBoxNC
+    Friend WithEvents labelNc91 As RenlevoControls.LabelNC
+    Friend WithEvents dropDownAtRiskTableContents As RenlevoControls.ComboBoxNC
+    Friend WithEvents labelNc92 As RenlevoControls.LabelNC
+    Friend WithEvents labelNc93 As RenlevoControls.LabelNC
+    Friend WithEvents dropDownAtRiskTableGValueColorSource As RenlevoControls.ComboBoxNC
+    Friend WithEvents spinAtRiskTableMargSymText As RenlevoControls.SpinBoxNC
+    Friend WithEvents labelNc94 As RenlevoControls.LabelNC
+    Friend WithEvents spinAtRiskTableGLabelLineLengthI As RenlevoControls.SpinBoxNC
+    Friend WithEvents spinAtRiskTableGLabelLineWidthI As RenlevoControls.SpinBoxNC
+    Friend WithEvents checkAtRiskTableGLabelCustomLineLength As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkAtRiskTableGLabelCustomLineWidth As RenlevoControls.CheckBoxNC
+    Friend WithEvents panelNc52 As RenlevoControls.PanelNC
+    Friend WithEvents panelNc55 As RenlevoControls.PanelNC
+    Friend WithEvents labelNc95 As RenlevoControls.LabelNC
+    Friend WithEvents dropDownAtRiskTableWidthSourceGrp As RenlevoControls.ComboBoxNC
+    Friend WithEvents spinGValueLineLength As RenlevoControls.SpinBoxNC
+    Friend WithEvents labelNc97 As RenlevoControls.LabelNC
+    Friend WithEvents panelAtRiskTableLineSym As RenlevoControls.PanelNC
+    Friend WithEvents panelNc68 As RenlevoControls.PanelNC
+    Friend WithEvents labelNc98 As RenlevoControls.LabelNC
+    Friend WithEvents dropDownAtRiskTableLineSymSizeSource As RenlevoControls.ComboBoxNC
+    Friend WithEvents labelNc99 As RenlevoControls.LabelNC
+    Friend WithEvents dropDownAtRiskTableLineSymSource As RenlevoControls.ComboBoxNC
+    Friend WithEvents headingUnderline40 As RenlevoControls.HeadingUnderline
+    Friend WithEvents dropDownAtRiskTableDispLineGrp As RenlevoControls.ComboBoxNC
+    Friend WithEvents panelNc67 As RenlevoControls.PanelNC
+    Friend WithEvents headingUnderline47 As RenlevoControls.HeadingUnderline
+    Friend WithEvents panelNc83 As RenlevoControls.PanelNC
+    Friend WithEvents headingUnderline49 As RenlevoControls.HeadingUnderline
+    Friend WithEvents panelNc60 As RenlevoControls.PanelNC
+    Friend WithEvents spinGValueLineWidth As RenlevoControls.SpinBoxNC
+    Friend WithEvents labelNc96 As RenlevoControls.LabelNC
+    Friend WithEvents btnNumberAtRiskTableX As RenlevoControls.ButtonNC
+    Friend WithEvents comboAtRiskTableGLabelPrefix As RenlevoControls.ComboBoxNC
+End Class
+End Namespace

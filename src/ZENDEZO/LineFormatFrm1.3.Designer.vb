@@ -1,0 +1,61 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class LineFormatFrm1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents FormLabel00 As System.Windows.Forms.Label
+    Friend WithEvents FormLabel01 As System.Windows.Forms.Label
+    Friend WithEvents FormLabel02 As System.Windows.Forms.Label
+    Friend WithEvents FormButton01 As RenlevoControls.SplitButton
+    Friend WithEvents FormLabel03 As System.Windows.Forms.Label
+    Friend WithEvents FormButton02 As RenlevoControls.SplitButton
+    Friend WithEvents FormLabel04 As System.Windows.Forms.Label
+    Friend WithEvents FormButton03 As RenlevoControls.SplitButton
+    Friend WithEvents FormLabel05 As System.Windows.Forms.Label
+    Friend WithEvents FormButton04 As RenlevoControls.SplitButton
+    Friend WithEvents FormLabel06 As System.Windows.Forms.Label
+    Friend WithEvents FormLabel07 As System.Windows.Forms.Label
+    Friend WithEvents FormLabel08 As System.Windows.Forms.Label
+    Friend WithEvents FormLabel09 As System.Windows.Forms.Label
+    Friend WithEvents FormLabel10 As System.Windows.Forms.Label
+    Friend WithEvents FormButton05 As RenlevoControls.SplitButton
+    Friend WithEvents FormButton06 As RenlevoControls.SplitButton
+    Friend WithEvents FormButton07 As RenlevoControls.SplitButton
+    Friend WithEvents FormButton08 As RenlevoControls.SplitButton
+    Friend WithEvents FormButton09 As RenlevoControls.SplitButton
+    Friend WithEvents FormButton10 As RenlevoControls.SplitButton
+    Friend WithEvents FormButton11 As RenlevoControls.SplitButton
+    Friend WithEvents FormButton12 As RenlevoControls.SplitButton
+    Friend WithEvents FormButton13 As RenlevoControls.SplitButton
+    Friend WithEvents FormButton14 As RenlevoControls.SplitButton
+    Friend WithEvents FormButton15 As RenlevoControls.SplitButton
+    Friend WithEvents FormButton16 As RenlevoControls.SplitButton
+    Friend WithEvents FormLabel11 As System.Windows.Forms.Label
+    Friend WithEvents FormLabel12 As System.Windows.Forms.Label
+    Friend WithEvents FormLabel13 As System.Windows.Forms.Label
+    Friend WithEvents FormLabel14 As System.Windows.Forms.Label
+    Friend WithEvents FormLabel15 As System.Windows.Forms.Label
+    Friend WithEvents FormLabel16 As System.Windows.Forms.Label
+    Friend WithEvents FormLabel17 As System.Windows.Forms.Label
+    Friend WithEvents FormLabel18 As System.Windows.Forms.Label
+    Friend WithEvents FormLabel19 As System.Windows.Forms.Label
+    Friend WithEvents FormLabel20 As System.Windows.Forms.Label
+    Friend WithEvents FormLabel21 As System.Windows.Forms.Label
+    Friend WithEvents FormLabel22 As System.Windows.Forms.Label
+    Friend WithEvents FormLabel23 As System.Windows.Forms.Label
+    Friend WithEvents FormLabel24 As System.Windows.Forms.Label
+    Friend WithEvents FormLabel25 As System.Windows.Forms.Label
+    Friend WithEvents FormLabel26 As System.Windows.Forms.Label
+    Friend WithEvents FormButton17 As RenlevoControls.SplitButton
+    Friend WithEvents FormButton18 As RenlevoControls.SplitButton
+    Friend WithEvents FormButton19 As RenlevoControls.SplitButton
+    Friend WithEvents FormButton20 As RenlevoControls.SplitButton
+    Friend WithEvents FormButton21 As RenlevoControls.SplitButton
+    Friend WithEvents FormButton22 As RenlevoControls.SplitButton
+    Friend WithEvents FormButton23 As RenlevoControls.SplitButton
+    Friend WithEvents FormButton24 As RenlevoControls.SplitButton
+    Friend WithEvents FormButton25 As RenlevoControls.SplitButton
+    Friend WithEvents FormButton26 As RenlevoControls.SplitButton
+    Friend WithEvents FormButton27 As RenlevoControls.SplitButton
+    Friend WithEvents FormButton28 As RenlevoControls.SplitButton
+End Class
+End Namespace

@@ -1,0 +1,10 @@
+Imports RenlevoControls
+
+Namespace ZENDEZO
+Partial Public NotInheritable Class MetaDisplay3DFrm
+	Inherits System.Windows.Forms.Form
+#Region "Windows Form Designer generated code "
+#End Region
+
+End Class
+End Namespace

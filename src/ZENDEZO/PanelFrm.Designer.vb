@@ -1,0 +1,59 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class PanelFrm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents separator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents menuUpdateNotes As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Menu_Tools As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Menu_Tools_Calculators As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents P_072_ProbCalc As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents separator71 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents P_138_ChiSquareESCalc As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents P_144_ORPropCalc As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents P_137_SDCalc As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menuSurvParmConvTool139 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Menu_Tools_Macros As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents P_200_MacroHome As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Menu_Tools_Macros_Play As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents panelSolveForBase As RenlevoControls.PanelNC
+    Friend WithEvents radioButtonBase As RenlevoControls.RadioButtonNC
+    Friend WithEvents splitContainerNc1 As RenlevoControls.SplitContainerNC
+    Friend WithEvents panelHelpCenterBack As RenlevoControls.PanelCurvedNC
+    Friend WithEvents panelNc5 As RenlevoControls.PanelNC
+    Friend WithEvents panelHelpCenterButtons As RenlevoControls.PanelNC
+    Friend WithEvents panelGuideMeNew As RenlevoControls.PanelNC
+    Friend WithEvents btnHelpCenterGuideMeStop As RenlevoControls.ButtonOrange
+    Friend WithEvents btnHelpCenterGuideMeForward As RenlevoControls.ButtonOrange
+    Friend WithEvents btnHelpCenterGuideMeBackward As RenlevoControls.ButtonOrange
+    Friend WithEvents btnHelpCenterGuideMeMain As RenlevoControls.ButtonOrange
+    Friend WithEvents panelNc1 As RenlevoControls.PanelNC
+    Friend WithEvents labelNc3 As RenlevoControls.LabelNC
+    Friend WithEvents btnHelpCenterQuickStart As RenlevoControls.ButtonOrange
+    Friend WithEvents btnHelpCenterVideosAll As RenlevoControls.ButtonOrange
+    Friend WithEvents btnHelpCenterVideosGettingStarted As RenlevoControls.ButtonOrange
+    Friend WithEvents panelNc4 As RenlevoControls.PanelNC
+    Friend WithEvents labelNc2 As RenlevoControls.LabelNC
+    Friend WithEvents btnHelpCenterExampleSettingsFile As RenlevoControls.ButtonOrange
+    Friend WithEvents btnHelpCenterValidation As RenlevoControls.ButtonOrange
+    Friend WithEvents btnHelpCenterExamples As RenlevoControls.ButtonOrange
+    Friend WithEvents btnHelpCenterDocumentation As RenlevoControls.ButtonOrange
+    Friend WithEvents panelNc2 As RenlevoControls.PanelNC
+    Friend WithEvents labelNc1 As RenlevoControls.LabelNC
+    Friend WithEvents panelNotesBack As RenlevoControls.PanelCurvedNC
+    Friend WithEvents panelNc6 As RenlevoControls.PanelNC
+    Public WithEvents RichTextBox_Notes As System.Windows.Forms.RichTextBox
+    Friend WithEvents panelCurvedInfo As RenlevoControls.PanelCurvedNC
+    Friend WithEvents labelNc4 As RenlevoControls.LabelNC
+    Friend WithEvents panelNc108 As RenlevoControls.PanelNC
+    Friend WithEvents panelCurvedHelpCenter As RenlevoControls.PanelCurvedNC
+    Friend WithEvents btnHelpCenterShow As RenlevoControls.ButtonNC
+    Friend WithEvents panelHelp As RenlevoControls.PanelNC
+    Friend WithEvents btnPurchase As RenlevoControls.ButtonOrange
+    Friend WithEvents btnHelpVideos As RenlevoControls.ButtonOrange
+    Friend WithEvents btnHelp As RenlevoControls.ButtonOrange
+    Friend WithEvents btnShowHideToolbar As RenlevoControls.ButtonOrange
+    Friend WithEvents separator16 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents menuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menuHelpVideosProcWindow As System.Windows.Forms.ToolStripMenuItem
+End Class
+End Namespace

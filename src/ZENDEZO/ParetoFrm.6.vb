@@ -1,0 +1,402 @@
+Imports Nevron.Chart
+Imports Nevron.Chart.WinForm
+Imports System.Drawing.Drawing2D
+Imports System.Drawing.Printing
+Imports TXTextControl.DocumentServer
+Imports TXTextControl.DocumentServer.Fields
+Imports TXTextControl.DocumentServer.HTML.CSS
+Imports TXTextControl.DocumentServer.Layout
+Imports TXTextControl.DocumentServer.Shapes
+Imports TXTextControl
+Imports FarPoint.Win.Spread.Model.CellBorderModel
+Imports GrapeCity.Spreadsheet.Data
+Imports FarPoint.Win
+Imports FarPoint.Win.Spread
+Imports Nevron
+Imports Reporting
+
+Namespace ZENDEZO
+Partial Public NotInheritable Class ParetoFrm
+    Inherits System.Windows.Forms.Form
+
+
+    Private Sub HandleOptionClick(sender As Object, e As EventArgs)
+        ' Skip starts True so every branch ends in a redraw. Only the legend group moves at the
+        ' list ends and the shift routines can hold it back.
+        Dim Skip As Boolean = True
+        ' Until _eventsWired is set, no editor opens, no state changes and no redraw starts.
+        If Not _eventsWired Then Exit Sub
+
+        ' The implicit cast from Object needs sender to be a Button, or it throws
+        ' InvalidCastException.
+        Dim Bt As Button = sender
+
+
+        Dim Source As String = Bt.Name
+        ' Dispatch goes by control Name and the first matching Case wins. Every button wired to
+        ' this handler needs a distinct Name, or the later Case never runs.
+        Select Case Source
+            Case Button42.Name : CurrentStep = 101 : AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47473), _barChart.Labs.Title1(2), CInt(FormKind))
+            Case Button6.Name : CurrentStep = 102 : AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47510), _barChart.Labs.Title2(2), CInt(FormKind))
+            Case Button5.Name : CurrentStep = 103 : AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47547), _barChart.Labs.Title1(3), CInt(FormKind))
+            Case Button32.Name : CurrentStep = 104 : AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47590), _barChart.Labs.Title2(3), CInt(FormKind))
+            Case Button27.Name : CurrentStep = 105 : AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47633), _barChart.Labs.Title1(0), CInt(FormKind))
+            Case Button25.Name : CurrentStep = 106 : AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47672), _barChart.Labs.Title2(0), CInt(FormKind))
+            Case Button232.Name : CurrentStep = 107 : AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47711), _barChart.Labs.Title1(1), CInt(FormKind))
+            Case Button21.Name : CurrentStep = 108 : AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47752), _barChart.Labs.Title2(1), CInt(FormKind))
+            Case Button2.Name : CurrentStep = 109
+                Dim N As Integer
+                ' The value depends on orientation. Axes 0 and 1 take 12 in orientation 0 and 10
+                ' otherwise. Axes 2 and 3 take the reverse, see the Button1 and Button10 cases.
+                If _barChart.PD.Orientation = 0 Then N = 12 Else N = 10
+                AxisHelper.EditTextLine(0, N, StringTable.ReadString(86689), _barChart.Axis(0).Label, CInt(FormKind))
+            Case Button122.Name : CurrentStep = 110
+                Dim N As Integer
+                If _barChart.PD.Orientation = 0 Then N = 12 Else N = 10
+                AxisHelper.EditTextLine(1, N, StringTable.ReadString(86768), _barChart.Axis(1).Label, CInt(FormKind))
+            Case Button1.Name : CurrentStep = 111
+                Dim N As Integer
+                If _barChart.PD.Orientation = 0 Then N = 10 Else N = 12
+                AxisHelper.EditTextLine(2, N, StringTable.ReadString(86847), _barChart.Axis(2).Label, CInt(FormKind))
+            Case Button10.Name : CurrentStep = 112
+                Dim N As Integer
+                If _barChart.PD.Orientation = 0 Then N = 10 Else N = 12
+                AxisHelper.EditTextLine(3, N, StringTable.ReadString(86922), _barChart.Axis(3).Label, CInt(FormKind))
+            Case Button72.Name : CurrentStep = 113
+                Dim N As Integer = 13
+                AxisHelper.EditTextLine(0, N, StringTable.ReadString(86997), _barChart.Axis(0).Ref.Label, CInt(FormKind))
+            Case Button14.Name : CurrentStep = 114
+                Dim N As Integer = 13
+                AxisHelper.EditTextLine(1, N, StringTable.ReadString(87096), _barChart.Axis(1).Ref.Label, CInt(FormKind))
+            Case Button16.Name
+                Dim N As Integer
+                ' Reference labels of axes 2 and 3 take 13 only in orientation 0 and 3 otherwise.
+                ' Axes 0 and 1 always take 13.
+                If _barChart.PD.Orientation = 0 Then N = 13 Else N = 3
+                CurrentStep = 115
+                AxisHelper.EditTextLine(2, N, StringTable.ReadString(87195), _barChart.Axis(2).Ref.Label, CInt(FormKind))
+            Case Button8.Name : CurrentStep = 116
+                Dim N As Integer
+                If _barChart.PD.Orientation = 0 Then N = 13 Else N = 3
+                AxisHelper.EditTextLine(3, N, StringTable.ReadString(87288), _barChart.Axis(3).Ref.Label, CInt(FormKind))
+            Case Button9.Name : CurrentStep = 117
+                AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48201), _barChart.Legend.Label, CInt(FormKind))
+            Case ParetoButton01.Name : CurrentStep = 118
+                AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48244), _barChart.Legend.Label2, CInt(FormKind))
+            Case RefreshButton.Name : CurrentStep = 1
+                AxisHelper.EditFont(RefreshButton, _barChart.Labs.Title1(2), StringTable.ReadString(48287), CInt(FormKind))
+            Case Button02.Name : CurrentStep = 2
+                AxisHelper.EditFont(Button02, _barChart.Labs.Title2(2), StringTable.ReadString(48354), CInt(FormKind))
+            Case Button032.Name : CurrentStep = 3
+                AxisHelper.EditFont(Button032, _barChart.Labs.Title1(3), StringTable.ReadString(48421), CInt(FormKind))
+            Case Button01.Name : CurrentStep = 4
+                AxisHelper.EditFont(Button01, _barChart.Labs.Title2(3), StringTable.ReadString(48494), CInt(FormKind))
+            Case ButtonNc.Name : CurrentStep = 5
+                AxisHelper.EditFont(ButtonNc, _barChart.Labs.Title1(0), StringTable.ReadString(48567), CInt(FormKind))
+            Case Button26.Name : CurrentStep = 6
+                AxisHelper.EditFont(Button26, _barChart.Labs.Title2(0), StringTable.ReadString(48636), CInt(FormKind))
+            Case Button24.Name : CurrentStep = 7
+                AxisHelper.EditFont(Button24, _barChart.Labs.Title1(1), StringTable.ReadString(48705), CInt(FormKind))
+            Case Button22.Name : CurrentStep = 8
+                AxisHelper.EditFont(Button22, _barChart.Labs.Title2(1), StringTable.ReadString(48776), CInt(FormKind))
+            Case PrintButton.Name : CurrentStep = 9
+                AxisHelper.EditFont(PrintButton, _barChart.Legend.Label, StringTable.ReadString(48847), CInt(FormKind))
+            Case ParetoButton02.Name : CurrentStep = 34
+                AxisHelper.EditFont(ParetoButton02, _barChart.Legend.Label2, StringTable.ReadString(48910), CInt(FormKind))
+            Case Button09.Name : CurrentStep = 10
+                AxisHelper.EditFont(Button09, _barChart.Axis(0).Ref.Label, StringTable.ReadString(48973), CInt(FormKind))
+            Case ButtonNC4.Name : CurrentStep = 51
+                AxisHelper.EditFont(ButtonNC4, _barChart.DataLabelPct, StringTable.ReadString(298149), CInt(FormKind))
+            Case ButtonNC3.Name : CurrentStep = 52
+                Dim N As Integer
+                If _barChart.PD.Orientation = 0 Then N = 12 Else N = 10
+                AxisHelper.EditTextLine(0, N, StringTable.ReadString(298220), _barChart.DataLabelPct, CInt(FormKind))
+            Case ButtonNC2.Name : CurrentStep = 61
+                AxisHelper.EditFont(ButtonNC2, _barChart.DataLabel, StringTable.ReadString(52164), CInt(FormKind))
+            Case ButtonNC1.Name : CurrentStep = 62
+                Dim N As Integer
+                If _barChart.PD.Orientation = 0 Then N = 12 Else N = 10
+                AxisHelper.EditTextLine(0, N, StringTable.ReadString(52229), _barChart.DataLabel, CInt(FormKind))
+            Case Button15.Name : CurrentStep = 11
+                AxisHelper.EditFont(Button15, _barChart.Axis(1).Ref.Label, StringTable.ReadString(49048), CInt(FormKind))
+            Case Button17.Name : CurrentStep = 12
+                AxisHelper.EditFont(Button17, _barChart.Axis(2).Ref.Label, StringTable.ReadString(49125), CInt(FormKind))
+            Case Button102.Name : CurrentStep = 13
+                AxisHelper.EditFont(Button102, _barChart.Axis(3).Ref.Label, StringTable.ReadString(49198), CInt(FormKind))
+            Case Button042.Name : CurrentStep = 14
+                AxisHelper.EditFont(Button042, _barChart.Axis(0).Label, StringTable.ReadString(87381), CInt(FormKind))
+            Case Button13.Name : CurrentStep = 15
+                AxisHelper.EditFont(Button13, _barChart.Axis(1).Label, StringTable.ReadString(87488), CInt(FormKind))
+            Case Button05.Name : CurrentStep = 16
+                AxisHelper.EditFont(Button05, _barChart.Axis(2).Label, StringTable.ReadString(87595), CInt(FormKind))
+            Case Button11.Name : CurrentStep = 17
+                AxisHelper.EditFont(Button11, _barChart.Axis(3).Label, StringTable.ReadString(87698), CInt(FormKind))
+            Case Button62.Name : CurrentStep = 18
+                AxisHelper.EditFont(Button62, _barChart.Legend.GLab(0).TxT, StringTable.ReadString(49581), CInt(FormKind))
+            Case Button013.Name : CurrentStep = 19
+                AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), _barChart.Legend.GLab(0).TxT, CInt(FormKind))
+            Case Button7.Name : CurrentStep = 20
+                ' GroupOrder maps a list position to a group number. The editor works on the group
+                ' shown at that position, not on GLab at the position index.
+                Dim Num As Integer = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1)
+                AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & Num.ToString() & StringTable.ReadString(49740), _barChart.Legend.GLab(Num).TxT, CInt(FormKind))
+            Case Button12.Name : CurrentStep = 21
+                Dim Num As Integer = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1)
+                AxisHelper.EditFont(Button12, _barChart.Legend.GLab(Num).TxT, StringTable.ReadString(49713) & Num.ToString() & StringTable.ReadString(49767), CInt(FormKind))
+            Case Button033.Name : CurrentStep = 26
+                AxisHelper.EditFont(Button033, _barChart.Legend.VLab(0).TxT, StringTable.ReadString(49932), CInt(FormKind))
+            Case Button07.Name : CurrentStep = 27
+                ' _intArray4 maps the ParetoCheckedList02 position to the VLab entry to edit.
+                Dim Num As Integer = _intArray4(ParetoCheckedList02.SelectedIndex + 1)
+                AxisHelper.EditFont(Button07, _barChart.Legend.VLab(Num).TxT, StringTable.ReadString(50023) & Num.ToString() & StringTable.ReadString(49767), CInt(FormKind))
+            Case Button022.Name : CurrentStep = 28
+                AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), _barChart.Legend.VLab(0).TxT, CInt(FormKind))
+            Case Button063.Name : CurrentStep = 29
+                Dim Num As Integer = _intArray4(ParetoCheckedList02.SelectedIndex + 1)
+                AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & Num.ToString() & StringTable.ReadString(49740), _barChart.Legend.VLab(Num).TxT, CInt(FormKind))
+            Case Button053.Name : CurrentStep = 30
+                AxisHelper.EditFont(Button053, _barChart.Legend.SLab(0).TxT, StringTable.ReadString(50121), CInt(FormKind))
+            Case Button093.Name : CurrentStep = 31
+                ' _intArray3 maps the ParetoCheckedList01 position to the SLab entry to edit.
+                Dim Numb As Integer = _intArray3(ParetoCheckedList01.SelectedIndex + 1)
+                AxisHelper.EditFont(Button093, _barChart.Legend.SLab(Numb).TxT, StringTable.ReadString(50216) & Numb.ToString() & StringTable.ReadString(49767), CInt(FormKind))
+            Case Button04.Name : CurrentStep = 32
+                AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), _barChart.Legend.SLab(0).TxT, CInt(FormKind))
+            Case Button082.Name : CurrentStep = 33
+                Dim Numb As Integer = _intArray3(ParetoCheckedList01.SelectedIndex + 1)
+                AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & Numb.ToString() & StringTable.ReadString(49740), _barChart.Legend.SLab(Numb).TxT, CInt(FormKind))
+            Case ParetoButton04.Name : CurrentStep = 35
+                Dim Num As Integer = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1)
+                AxisHelper.EditFont(ParetoButton04, _barChart.Legend.GLab(Num).Title, StringTable.ReadString(50322), CInt(FormKind))
+            Case ParetoButton03.Name : CurrentStep = 36
+                Dim Num As Integer = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1)
+                AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & Num.ToString() & StringTable.ReadString(50403), _barChart.Legend.GLab(Num).Title, CInt(FormKind))
+            Case ParetoButton06.Name : CurrentStep = 39
+                Dim Numb As Integer = _intArray4(ParetoCheckedList02.SelectedIndex + 1)
+                AxisHelper.EditFont(ParetoButton06, _barChart.Legend.VLab(Numb).Title, StringTable.ReadString(50526), CInt(FormKind))
+            Case ParetoButton05.Name : CurrentStep = 40
+                Dim Numb As Integer = _intArray4(ParetoCheckedList02.SelectedIndex + 1)
+                AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) & Numb.ToString() & StringTable.ReadString(50403), _barChart.Legend.VLab(Numb).Title, CInt(FormKind))
+            Case ParetoButton08.Name : CurrentStep = 41
+                Dim Numb As Integer = _intArray3(ParetoCheckedList01.SelectedIndex + 1)
+                AxisHelper.EditFont(ParetoButton08, _barChart.Legend.SLab(Numb).Title, StringTable.ReadString(50526), CInt(FormKind))
+            Case ParetoButton07.Name : CurrentStep = 42
+                Dim Numb As Integer = _intArray3(ParetoCheckedList01.SelectedIndex + 1)
+                AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & Numb.ToString() & StringTable.ReadString(50403), _barChart.Legend.SLab(Numb).Title, CInt(FormKind))
+            Case Button072.Name : CurrentStep = 201
+                Dim O As Integer = 0
+                AxisHelper.EditLine(O, Button072, _barChart.Axis(0).Line, _barChart.Axis(0).TickMajor, StringTable.ReadString(87801), 0, CInt(FormKind))
+            Case Button08.Name : CurrentStep = 202
+                Dim O As Integer = 0
+                AxisHelper.EditLine(O, Button08, _barChart.Axis(0).Line, _barChart.Axis(0).TickMinor, StringTable.ReadString(87872), 0, CInt(FormKind))
+            Case Button19.Name : CurrentStep = 203
+                Dim O As Integer = 0
+                AxisHelper.EditLine(O, Button19, _barChart.Axis(1).Line, _barChart.Axis(1).TickMajor, StringTable.ReadString(87943), 0, CInt(FormKind))
+            Case Button18.Name : CurrentStep = 204
+                Dim O As Integer = 0
+                AxisHelper.EditLine(O, Button18, _barChart.Axis(1).Line, _barChart.Axis(1).TickMinor, StringTable.ReadString(88014), 0, CInt(FormKind))
+            Case Button062.Name : CurrentStep = 205
+                Dim O As Integer = 0
+                AxisHelper.EditLine(O, Button062, _barChart.Axis(2).Line, _barChart.Axis(2).TickMajor, StringTable.ReadString(88085), 1, CInt(FormKind))
+            Case Button20.Name : CurrentStep = 207
+                Dim O As Integer = 0
+                AxisHelper.EditLine(O, Button20, _barChart.Axis(3).Line, _barChart.Axis(3).TickMajor, StringTable.ReadString(88140), 1, CInt(FormKind))
+            Case ButtonNC6.Name : CurrentStep = 209
+                AxisHelper.EditFormat(StringTable.ReadString(88195), _barChart.Axis(0).Ref.Format, CInt(FormKind))
+            Case ButtonNC5.Name : CurrentStep = 210
+                AxisHelper.EditFormat(StringTable.ReadString(88240), _barChart.Axis(1).Ref.Format, CInt(FormKind))
+            Case ButtonNC8.Name : CurrentStep = 211
+                AxisHelper.EditFormat(StringTable.ReadString(88285), _barChart.DataLabelFormat, CInt(FormKind))
+            Case ButtonNC7.Name : CurrentStep = 212
+                AxisHelper.EditFormat(StringTable.ReadString(298275), _barChart.DataLabelFormatPct, CInt(FormKind))
+            ' Both buttons open the same scale editor for axes 0 and 1 together.
+            Case Button012.Name, Button043.Name : CurrentStep = 218
+                AxisHelper.EditScale(_barChart.Axis(0), _barChart.Axis(1), _hasMajorElementsAxes01, _hasMinorElementsAxes01, StringTable.ReadString(88320), CInt(FormKind), False)
+
+            Case Button03.Name : CurrentStep = 219
+                ' Button03 and Button023 open the same dialog but record different steps.
+                PlotFormFactory.ShowAxisExtendDialog(_barChart.Meta, StringTable.ReadString(51528), CInt(FormKind))
+            Case Button023.Name : CurrentStep = 220
+                PlotFormFactory.ShowAxisExtendDialog(_barChart.Meta, StringTable.ReadString(51528), CInt(FormKind))
+            Case Button4.Name : CurrentStep = 321
+                ' Comments are indexed straight from the list position, with no order map.
+                AxisHelper.EditFont(Button4, _barChart.Labs.Comments(ParetoCheckedList06.SelectedIndex + 1), StringTable.ReadString(51897), CInt(FormKind))
+            Case CancelButton.Name : CurrentStep = 557
+                AxisHelper.ShowLineFormDialog(StringTable.ReadString(78149), _barChart.BarS.Border.Line, _barChart.BarS.Border.LineAddEnds, CInt(FormKind))
+            Case ResetButton2.Name : CurrentStep = 559
+                AxisHelper.ShowSymbolFormatDialog(StringTable.ReadString(298304), _barChart.BarS.SymGroups, True, StringTable.ReadString(78172), Enums._SourceType.Fills, _barChart.BarS.FillGroups, CInt(FormKind), False)
+            Case ConfirmButton2.Name : CurrentStep = 560
+                AxisHelper.ShowFillDialog3(StringTable.ReadString(78172), _barChart.BarS.FillGroups, CInt(FormKind))
+            Case Button23.Name
+                ' A new reference line is appended at index NumLines. The array upper bound equals
+                ' the count, so entry 0 stays in front of the lines.
+                _barChart.NumLines += 1
+                ReDim Preserve _barChart.Line(_barChart.NumLines)
+                _barChart.Line(_barChart.NumLines).Active = 1
+                ' The new line spans the full reference range: horizontally over axis 2,
+                ' vertically over axis 0.
+                _barChart.Line(_barChart.NumLines).X1 = _barChart.Axis(2).Ref.Minimum
+                _barChart.Line(_barChart.NumLines).X2 = _barChart.Axis(2).Ref.Maximum
+                _barChart.Line(_barChart.NumLines).Y1 = _barChart.Axis(0).Ref.Minimum
+                _barChart.Line(_barChart.NumLines).Y2 = _barChart.Axis(0).Ref.Maximum
+                ' The new line starts with the style of the line that was last before it. Entry
+                ' NumLines - 1 always exists here, since entry 0 is kept.
+                _barChart.Line(_barChart.NumLines).Line = _barChart.Line(_barChart.NumLines - 1).Line.Clone
+                Dim OldVLab(_barChart.Legend.NumVLab) As LegendStructures.LegendGroupType
+                For I As Integer = 0 To _barChart.Legend.NumVLab
+                    OldVLab(I) = _barChart.Legend.VLab(I).Clone
+                Next
+                ' The legend holds line entries 1..NumLines followed by the extra lines. For
+                ' example, going from 2 to 3 lines with 2 extra lines moves NumVLab from 4 to 5.
+                _barChart.Legend.NumVLab = _barChart.NumLines + _barChart.NumExtraLines
+                ' ReDim without Preserve drops every legend entry. That is why OldVLab is filled
+                ' first and all entries are copied back from it.
+                ReDim _barChart.Legend.VLab(_barChart.Legend.NumVLab)
+                ' Entries below the new NumLines keep their old slots. The slot at NumLines gets a
+                ' fresh line entry.
+                For I As Integer = 0 To _barChart.NumLines
+                    If I < _barChart.NumLines Then
+                        _barChart.Legend.VLab(I) = OldVLab(I).Clone
+                    Else
+                        PlotRenderer3.ConfigureLegendGroup(3, _barChart.NumLines, _barChart.Legend.VLab(I))
+                    End If
+                Next
+                ' Extra-line entries move up one slot. With the numbers above, old entries 3 and 4
+                ' land in 4 and 5. This needs the old NumVLab to equal the old NumLines plus
+                ' NumExtraLines, or OldVLab is indexed past its end.
+                For I As Integer = 1 To _barChart.NumExtraLines
+                    _barChart.Legend.VLab(I + _barChart.NumLines) = OldVLab(I + _barChart.NumLines - 1).Clone
+                Next
+                ' Lists are zero-based while entries start at 1. NumLines - 1 is the new line's
+                ' position in the list.
+                FillLineList(_barChart.NumLines - 1)
+                FillLegendList(_barChart.NumLines - 1)
+            Case Button073.Name
+                Dim P As Integer = ParetoCheckedList04.SelectedIndex + 1
+                ' At least one line is kept. The same position is removed from Line and from VLab,
+                ' so line k keeps its legend entry at VLab(k).
+                If _barChart.NumLines > 1 And P >= 0 Then
+                    PlotFormFactory.RemoveArrayItem(_barChart.NumLines, P, _barChart.Line)
+                    PlotFormFactory.RemoveArrayItem(_barChart.Legend.NumVLab, P, _barChart.Legend.VLab)
+                    FillLineList(_barChart.NumLines - 1)
+                    FillLegendList(_barChart.NumLines - 1)
+                End If
+            Case Button3.Name
+                _barChart.Labs.NumComments += 1
+                ReDim Preserve _barChart.Labs.Comments(_barChart.Labs.NumComments)
+                ' The new comment copies the previous last one. Only the offsets, rotation and
+                ' location of the current LayType are then cleared, so the other layout types keep
+                ' the copied values.
+                _barChart.Labs.Comments(_barChart.Labs.NumComments) = _barChart.Labs.Comments(_barChart.Labs.NumComments - 1).Clone
+                With _barChart.Labs.Comments(_barChart.Labs.NumComments)
+                    .Active = 1
+                    .ShiftV(.LayType) = 0
+                    .ShiftH(.LayType) = 0
+                    .Rotation(.LayType) = 0
+                    .LocationV(.LayType) = ""
+                    .LocationH(.LayType) = ""
+                    ' The default text carries the new comment count. For example, the fourth
+                    ' comment is numbered 4.
+                    .Text = StringTable.ReadString(54920) & _barChart.Labs.NumComments.ToString()
+                End With
+                FillCommentList(_barChart.Labs.NumComments - 1)
+            Case Button092.Name
+                Dim PT As Integer = ParetoCheckedList06.SelectedIndex + 1
+                ' At least one comment is kept. PT - 1 is the list position of the removed
+                ' comment, which the next comment now fills.
+                If _barChart.Labs.NumComments > 1 And PT >= 0 Then
+                    PlotFormFactory.RemoveArrayItem(_barChart.Labs.NumComments, PT, _barChart.Labs.Comments)
+                    FillCommentList(PT - 1)
+                End If
+            Case Button52.Name
+                Dim P As Integer = ParetoCheckedList05.SelectedIndex + 1
+                ' Group and Value grow with NumGroups. Ref grows with NumRefs. Both counts rise by
+                ' one, so each new group gets exactly one new ref.
+                _barChart.ExtraSymbols.NumGroups += 1
+                _barChart.ExtraSymbols.NumRefs += 1
+                ReDim Preserve _barChart.ExtraSymbols.Group(_barChart.ExtraSymbols.NumGroups)
+                ReDim Preserve _barChart.ExtraSymbols.Value(_barChart.ExtraSymbols.NumGroups)
+                ReDim Preserve _barChart.ExtraSymbols.Ref(_barChart.ExtraSymbols.NumRefs)
+                ' The new group takes its settings from the previous last group. Its ref starts
+                ' active with empty locations.
+                _barChart.ExtraSymbols.Group(_barChart.ExtraSymbols.NumGroups) = _barChart.ExtraSymbols.Group(_barChart.ExtraSymbols.NumGroups - 1).Clone
+                _barChart.ExtraSymbols.Ref(_barChart.ExtraSymbols.NumRefs).Active = 1
+                _barChart.ExtraSymbols.Ref(_barChart.ExtraSymbols.NumRefs).LocationX = ""
+                _barChart.ExtraSymbols.Ref(_barChart.ExtraSymbols.NumRefs).LocationY = ""
+                ' The symbol legend count follows NumRefs, so SLab gets one entry per ref.
+                _barChart.Legend.NumSLab = _barChart.ExtraSymbols.NumRefs
+                ReDim Preserve _barChart.Legend.SLab(_barChart.ExtraSymbols.NumRefs)
+                PlotRenderer3.ConfigureLegendGroup(4, _barChart.ExtraSymbols.NumRefs, _barChart.Legend.SLab(_barChart.ExtraSymbols.NumRefs))
+                FillSymbolGroupList(P)
+                FillExtraSymbolList(_barChart.ExtraSymbols.NumRefs)
+            Case Button083.Name
+                Dim P As Integer = ParetoCheckedList05.SelectedIndex + 1
+                Dim G As Integer = _barChart.ExtraSymbols.NumGroups
+                ' GG clamps the list position to the new last group when the last one is removed.
+                ' For example, with G = 3 and P = 3, GG is 2.
+                Dim GG As Integer = P
+                If GG > G - 1 Then GG = G - 1
+                If G > 1 And P >= 0 Then
+                    ' NumSLab is synced to NumRefs before removal so both arrays lose the same
+                    ' position from the same count.
+                    _barChart.Legend.NumSLab = _barChart.ExtraSymbols.NumRefs
+                    PlotFormFactory.RemoveArrayItem(_barChart.ExtraSymbols.NumGroups, P, _barChart.ExtraSymbols.Group)
+                    PlotFormFactory.RemoveArrayItem(_barChart.ExtraSymbols.NumRefs, P, _barChart.ExtraSymbols.Ref)
+                    PlotFormFactory.RemoveArrayItem(G, P, _barChart.ExtraSymbols.Value)
+                    PlotFormFactory.RemoveArrayItem(_barChart.Legend.NumSLab, P, _barChart.Legend.SLab)
+                    FillSymbolGroupList(GG)
+                    FillExtraSymbolList(GG)
+                End If
+            Case ButtonNC10.Name
+                Dim P As Integer = ParetoCheckedList03.SelectedIndex + 1
+                ' Position 0 means nothing is selected, and position 1 is already the top. Neither
+                ' moves anything, and Skip = False suppresses the redraw.
+                Select Case P
+                    Case 0, 1
+                        Skip = False
+                    Case Else
+                        ' Moving up swaps with the entry above. P - 2 is where the moved entry now
+                        ' sits in the zero-based list.
+                        SpecialFunctions.Swap(_barChart.Legend.GroupOrder(P), _barChart.Legend.GroupOrder(P - 1))
+                        FillGroupList(P - 2)
+                End Select
+            Case ButtonNC9.Name
+                Dim Last As Integer = _barChart.NumSyms
+                Dim P As Integer = ParetoCheckedList03.SelectedIndex + 1
+                Select Case P
+                    ' The last position (NumSyms) cannot move down, so the redraw is skipped.
+                    Case Last
+                        Skip = False
+                    Case Else
+                        ' Moving down swaps with the entry below. P is the moved entry's new
+                        ' zero-based list position.
+                        SpecialFunctions.Swap(_barChart.Legend.GroupOrder(P), _barChart.Legend.GroupOrder(P + 1))
+                        FillGroupList(P)
+                End Select
+            Case Button06.Name
+                ' Skip is handed to the shift routine. Whether the redraw below runs depends on
+                ' its value after the call.
+                PlotRenderer3.ShiftSelectedItems(0, _barChart.Legend.NumEntryOrder, _barChart.Legend.EntryOrder, ListBox01, Skip)
+            Case Button052.Name
+                PlotRenderer3.ShiftSelectedItems(1, _barChart.Legend.NumEntryOrder, _barChart.Legend.EntryOrder, ListBox01, Skip)
+            Case ButtonNC14.Name
+                ' The first argument picks the kind of shift. The same routine serves both the
+                ' legend entry order and the bar order.
+                PlotRenderer3.ShiftSelectedItems(0, _barChart.NumOrder, _barChart.Order, ListBox02, Skip)
+            Case ButtonNC13.Name
+                PlotRenderer3.ShiftSelectedItems(1, _barChart.NumOrder, _barChart.Order, ListBox02, Skip)
+            Case ButtonNC12.Name
+                PlotRenderer3.ShiftSelectedItems(2, _barChart.NumOrder, _barChart.Order, ListBox02, Skip)
+            Case ButtonNC11.Name
+                PlotRenderer3.ShiftSelectedItems(3, _barChart.NumOrder, _barChart.Order, ListBox02, Skip)
+            Case RunButton.Name
+                ' Only the flag is set here. The redraw below still runs.
+                _groupCountChanged = 1
+        End Select
+        ' The redraw follows every branch, including editors the user may have closed without
+        ' changes, unless Skip was cleared.
+        If Skip = True Then StartBackgroundRedraw()
+    End Sub
+
+End Class
+End Namespace

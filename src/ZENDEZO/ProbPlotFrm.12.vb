@@ -1,0 +1,239 @@
+Option Strict Off
+Option Explicit On
+
+Imports System.Drawing.Printing
+
+Imports Reporting
+Imports RenlevoControls
+
+Imports Nevron.Chart
+Imports Nevron.Chart.WinForm
+Imports Nevron.GraphicsCore
+Imports Nevron.Dom
+
+Imports Extreme.Statistics
+Imports System.Drawing.Imaging
+Imports TXTextControl
+
+Namespace ZENDEZO
+Partial Public NotInheritable Class ProbPlotFrm
+	Inherits System.Windows.Forms.Form
+
+	''' <summary>
+	''' Copies the changed spinner's value into the matching plot setting, then starts a redraw.
+	''' Each value is a Decimal, and Option Strict Off lets it convert implicitly to the target
+	''' property's type.
+	''' </summary>
+	Private Sub OnSpinBoxValueChanged(ByVal S As System.Object, ByVal E As System.EventArgs)
+		'Save visual properties to customizing variables
+		Dim i, Ind As Integer
+		Dim Snam As String
+
+		' While _flagThree is False, spinner changes are ignored: nothing is stored and no redraw
+		' starts.
+		If Not _flagThree Then Exit Sub
+
+		' The sender must be a SpinBoxNC, or this cast throws. Branches are chosen by control
+		' name, so every spinner needs a unique name; a duplicate would only ever reach the first
+		' matching branch.
+		Snam = CType(S, RenlevoControls.SpinBoxNC).Name
+
+		If Snam = SpinAlphaPL.Name Then
+			_probPlot.ConfLineIndicator.Alpha = CType(SpinAlphaPL, NumericUpDown).Value
+
+		ElseIf Snam = SpinNumCalc.Name Then
+			_probPlot.ConfLineIndicator.NumCalcs = CType(SpinNumCalc, NumericUpDown).Value
+
+		ElseIf Snam = GetSpinBox02().Name Then
+			' The list position is shifted by one to index Comments. For example, the second item
+			' (SelectedIndex 1) maps to Comments(2). With nothing selected, SelectedIndex is -1
+			' and the index becomes 0.
+			With _probPlot.Labs.Comments(GetCheckedListBox7().SelectedIndex + 1)
+				' Only the entry for the comment's current LayType changes; the values for other
+				' layout types stay as they were.
+				.Rotation(.LayType) = CType(GetSpinBox02(), NumericUpDown).Value
+			End With
+		ElseIf Snam = GetSpinBox03().Name Then
+			With _probPlot.Labs.Comments(GetCheckedListBox7().SelectedIndex + 1)
+				.ShiftV(.LayType) = CType(GetSpinBox03(), NumericUpDown).Value
+			End With
+		ElseIf Snam = GetSpinBox04().Name Then
+			With _probPlot.Labs.Comments(GetCheckedListBox7().SelectedIndex + 1)
+				.ShiftH(.LayType) = CType(GetSpinBox04(), NumericUpDown).Value
+			End With
+
+
+		ElseIf Snam = GetSpinBox32().Name Then
+			_probPlot.PlotData.DataWidth = CType(GetSpinBox32(), NumericUpDown).Value
+
+		ElseIf Snam = GetSpinBox4().Name Then
+			_probPlot.PlotData.DataHeight = CType(GetSpinBox4(), NumericUpDown).Value
+
+		ElseIf Snam = GetSpinBox10().Name Then
+			_probPlot.Legend.MarginInside(0) = CType(GetSpinBox10(), NumericUpDown).Value
+
+		ElseIf Snam = GetSpinBox9().Name Then
+			_probPlot.Legend.MarginInside(1) = CType(GetSpinBox9(), NumericUpDown).Value
+		ElseIf Snam = GetSpinBox8().Name Then
+			_probPlot.Legend.MarginInside(2) = CType(GetSpinBox8(), NumericUpDown).Value
+		ElseIf Snam = GetSpinBox7().Name Then
+			_probPlot.Legend.MarginInside(3) = CType(GetSpinBox7(), NumericUpDown).Value
+
+		ElseIf Snam = GetSpinBox62().Name Then
+			_probPlot.Legend.MarginInsideBetweenColumns = CType(GetSpinBox62(), NumericUpDown).Value
+
+		ElseIf Snam = GetSpinBox6().Name Then
+			_probPlot.Legend.MarginBetweenRowSections = CType(GetSpinBox6(), NumericUpDown).Value
+
+		ElseIf Snam = GetSpinBox132().Name Then
+			_probPlot.Legend.MarginInsideBetweenSymText = CType(GetSpinBox132(), NumericUpDown).Value
+
+		ElseIf Snam = GetSpinBox52().Name Then
+			_probPlot.Legend.Margin(0) = CType(GetSpinBox52(), NumericUpDown).Value
+
+		ElseIf Snam = GetSpinBox3().Name Then
+			_probPlot.Legend.Margin(1) = CType(GetSpinBox3(), NumericUpDown).Value
+
+		ElseIf Snam = GetSpinBox44().Name Then
+			_probPlot.Legend.Margin(2) = CType(GetSpinBox44(), NumericUpDown).Value
+
+		ElseIf Snam = GetSpinBox54().Name Then
+			_probPlot.Legend.Margin(3) = CType(GetSpinBox54(), NumericUpDown).Value
+
+		ElseIf Snam = GetSpinBox14().Name Then
+			_probPlot.Legend.SpacingAfter = CType(GetSpinBox14(), NumericUpDown).Value
+
+		ElseIf Snam = GetSpinBox22().Name Then
+			_probPlot.Legend.SpacingBefore = CType(GetSpinBox22(), NumericUpDown).Value
+
+		ElseIf Snam = GetSpinBox2().Name Then
+			_probPlot.Legend.ShiftV = CType(GetSpinBox2(), NumericUpDown).Value
+
+		ElseIf Snam = GetSpinBox12().Name Then
+			_probPlot.Legend.ShiftH = CType(GetSpinBox12(), NumericUpDown).Value
+
+			'     CaseII objects need to save values to indicated case to visual properties
+		ElseIf Snam = GetSpinBox122().Name Then
+			With _probPlot.Legend.SLab(0)
+				.SymbolSize = CType(GetSpinBox122(), NumericUpDown).Value
+			End With
+		ElseIf Snam = GetSpinBox11().Name Then
+			' _sLabIndexes maps the shifted list position to an SLab index. SLab(0) is set only by
+			' its own spinner in the branch above.
+			With _probPlot.Legend.SLab(_sLabIndexes(GetCheckedListBox2().SelectedIndex + 1))
+				.SymbolSize = CType(GetSpinBox11(), NumericUpDown).Value
+			End With
+
+			'     CaseIII objects need to save group number to indicated case to visual properties
+		ElseIf Snam = GetSpinBox13().Name Then
+			With _probPlot.Legend.GLab(0)
+				.SymbolSize = CType(GetSpinBox13(), NumericUpDown).Value
+			End With
+		ElseIf Snam = GetSpinBox013().Name Then
+			' GroupOrder turns the displayed list position into the GLab index, so the edit
+			' reaches the group shown, not the one at that raw position.
+			Ind = _probPlot.Legend.GroupOrder(GetCheckedListBox4().SelectedIndex + 1)
+			With _probPlot.Legend.GLab(Ind)
+				.SymbolSize = CType(GetSpinBox013(), NumericUpDown).Value
+			End With
+		ElseIf Snam = GetSpinBox1().Name Then
+			i = _probPlot.Legend.GroupOrder(GetCheckedListBox4().SelectedIndex + 1)
+			With _probPlot.Legend.GLab(i)
+				.VerticalSpace = CType(GetSpinBox1(), NumericUpDown).Value
+			End With
+
+			'     CaseIV objects need to save text number to indicated case to visual properties
+		ElseIf Snam = GetSpinBox34().Name Then
+			' TLab entries for the selected list item are found through _groupIndexMap. TLab(0)
+			' has its own Width and Length spinners.
+			With _probPlot.Legend.TLab(_groupIndexMap(GetCheckedListBox1().SelectedIndex + 1))
+				.VerticalSpace = CType(GetSpinBox34(), NumericUpDown).Value
+			End With
+
+			'     CaseV objects need to save axis number to indicated case to visual properties
+		ElseIf Snam = GetSpinBox43().Name Then
+			' VLab entries are found through _vLabIndexes. VLab(0) has its own Width and Length
+			' spinners.
+			With _probPlot.Legend.VLab(_vLabIndexes(GetCheckedListBox3().SelectedIndex + 1))
+				.VerticalSpace = CType(GetSpinBox43(), NumericUpDown).Value
+			End With
+		ElseIf Snam = GetSpinBox53().Name Then
+			With _probPlot.Legend.SLab(_sLabIndexes(GetCheckedListBox2().SelectedIndex + 1))
+				.VerticalSpace = CType(GetSpinBox53(), NumericUpDown).Value
+			End With
+		ElseIf Snam = GetSpinBox5().Name Then
+			With _probPlot.Legend.TLab(0)
+				.Width = CType(GetSpinBox5(), NumericUpDown).Value
+			End With
+		ElseIf Snam = GetSpinBox23().Name Then
+			With _probPlot.Legend.TLab(_groupIndexMap(GetCheckedListBox1().SelectedIndex + 1))
+				.Width = CType(GetSpinBox23(), NumericUpDown).Value
+			End With
+		ElseIf Snam = GetSpinBox42().Name Then
+			With _probPlot.Legend.TLab(0)
+				.Length = CType(GetSpinBox42(), NumericUpDown).Value
+			End With
+		ElseIf Snam = GetSpinBox33().Name Then
+			With _probPlot.Legend.TLab(_groupIndexMap(GetCheckedListBox1().SelectedIndex + 1))
+				.Length = CType(GetSpinBox33(), NumericUpDown).Value
+			End With
+
+		ElseIf Snam = SpinBox03.Name Then
+			With _probPlot.Legend.VLab(0)
+				.Width = CType(SpinBox03, NumericUpDown).Value
+			End With
+		ElseIf Snam = SpinBox02.Name Then
+			With _probPlot.Legend.VLab(_vLabIndexes(GetCheckedListBox3().SelectedIndex + 1))
+				.Width = CType(SpinBox02, NumericUpDown).Value
+			End With
+		ElseIf Snam = SpinBox04.Name Then
+			With _probPlot.Legend.VLab(0)
+				.Length = CType(SpinBox04, NumericUpDown).Value
+			End With
+		ElseIf Snam = SpinBox01.Name Then
+			With _probPlot.Legend.VLab(_vLabIndexes(GetCheckedListBox3().SelectedIndex + 1))
+				.Length = CType(SpinBox01, NumericUpDown).Value
+			End With
+
+			'Plot Details Margins changes
+		ElseIf Snam = GetSpinBox012().Name Then
+			' Spinner names do not follow index order: 042 sets Margin(0), 032 sets Margin(1), 012
+			' sets Margin(2) and 022 sets Margin(3).
+			_probPlot.PlotData.Margin(2) = CType(GetSpinBox012(), NumericUpDown).Value
+
+		ElseIf Snam = GetSpinBox022().Name Then
+			_probPlot.PlotData.Margin(3) = CType(GetSpinBox022(), NumericUpDown).Value
+
+		ElseIf Snam = GetSpinBox042().Name Then
+			_probPlot.PlotData.Margin(0) = CType(GetSpinBox042(), NumericUpDown).Value
+
+		ElseIf Snam = GetSpinBox032().Name Then
+			_probPlot.PlotData.Margin(1) = CType(GetSpinBox032(), NumericUpDown).Value
+
+			'Background color (BC)
+		ElseIf Snam = GetSpinBoxNcSlot21().Name Then
+			_probPlot.PlotData.BackgroundTransparency = CType(GetSpinBoxNcSlot21(), NumericUpDown).Value
+
+		ElseIf Snam = GetSpinBoxNcSlot20().Name Then
+			_probPlot.PlotData.InteriorTransparency = CType(GetSpinBoxNcSlot20(), NumericUpDown).Value
+
+		ElseIf Snam = GetSpinBoxNcSlot30().Name Then
+			_probPlot.Legend.Transparency = CType(GetSpinBoxNcSlot30(), NumericUpDown).Value
+
+		ElseIf Snam = GetSpinBox63().Name Then
+			' Only the two extraction-limit spinners set _counter15 to 1; every other branch
+			' leaves it unchanged.
+			_counter15 = 1
+			_probPlot.ExLimits.NumGroups = CType(GetSpinBox63(), NumericUpDown).Value
+		ElseIf Snam = GetSpinBox01().Name Then
+			_counter15 = 1
+			_probPlot.ExLimits.NumPointsPerGroup = CType(GetSpinBox01(), NumericUpDown).Value
+
+		End If
+
+		' The redraw runs for every sender that passes the flag check, even when no branch matched
+		' its name.
+		StartBackgroundRedraw()
+	End Sub
+End Class
+End Namespace

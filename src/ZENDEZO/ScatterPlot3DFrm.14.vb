@@ -1,0 +1,59 @@
+Option Strict Off
+Option Explicit On
+
+Namespace ZENDEZO
+Partial Public NotInheritable Class ScatterPlot3DFrm
+	Inherits System.Windows.Forms.Form
+
+	''' <summary>
+	''' Copies Plot.Layout3D into the spin boxes and check box, so Plot must be set before this is
+	''' called.
+	''' </summary>
+	Friend Sub ApplyLayout3D()
+		Dim spinBox As RenlevoControls.SpinBoxNC = GetSpinBox4()
+		BindSpinBoxValue(spinBox, Plot.Layout3D.Elevation)
+		SetSpinBox42(spinBox)
+
+		spinBox = GetSpinBox12()
+		BindSpinBoxValue(spinBox, Plot.Layout3D.Rotation)
+		SetSpinBox15(spinBox)
+
+		spinBox = GetSpinBox22()
+		BindSpinBoxValue(spinBox, Plot.Layout3D.Perspective)
+		SetSpinBox2(spinBox)
+
+		spinBox = GetSpinBox3()
+		BindSpinBoxValue(spinBox, Plot.Layout3D.Depth)
+		SetSpinBox32(spinBox)
+
+		spinBox = GetSpinBox52()
+		BindSpinBoxValue(spinBox, Plot.Layout3D.Width)
+		SetSpinBox5(spinBox)
+
+		Dim checkBox As System.Windows.Forms.CheckBox = GetCheckBox1()
+		' The enum goes through an Integer copy, so a change BindCheckBox makes to it reaches the
+		' settings only through the assignment below.
+		Dim yesNoValue As Integer = CInt(Plot.Layout3D.Orthogonal)
+		BindCheckBox(checkBox, yesNoValue)
+		Plot.Layout3D.Orthogonal = CType(yesNoValue, Enums._YesNo)
+		' This cast throws unless the check box is a CheckBoxNC.
+		SetCheckBox17(CType(checkBox, RenlevoControls.CheckBoxNC))
+
+		spinBox = GetSpinBox8()
+		BindSpinBoxValue(spinBox, Plot.Layout3D.Height)
+		SetSpinBox8(spinBox)
+
+		spinBox = GetSpinBox6()
+		BindSpinBoxValue(spinBox, Plot.Layout3D.LightElevation)
+		SetSpinBox62(spinBox)
+
+		spinBox = GetSpinBox7()
+		BindSpinBoxValue(spinBox, Plot.Layout3D.LightRotation)
+		SetSpinBox72(spinBox)
+
+		LoadLayoutRadios()
+		UpdateControlStates()
+	End Sub
+
+End Class
+End Namespace

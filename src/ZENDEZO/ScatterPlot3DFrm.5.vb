@@ -1,0 +1,229 @@
+Imports Reporting
+Imports Reporting.ScatterPlot3DModule
+
+Namespace ZENDEZO
+Partial Public NotInheritable Class ScatterPlot3DFrm
+    Inherits System.Windows.Forms.Form
+
+    Dim _extentDirty%
+
+    ''' <summary>
+    ''' These maps are read at list index + 1, so slot 0 does not stand for any list row. For
+    ''' example, list row 0 maps through element 1.
+    ''' </summary>
+    Dim _intArray2%(), ItemIndexMap%(), _vertLabIndex%()
+
+    Private Sub ComboBoxTextChanged(ByVal d As Object, ByVal e As System.EventArgs)
+
+        ' TextChanged also fires while the boxes are being filled during setup, so nothing is
+        ' copied into Plot or redrawn until the form is marked initialized.
+        If Not _isInitialized Then Exit Sub
+        Dim Nm$
+        Nm = CType(d, System.Windows.Forms.ComboBox).Name
+        Select Case Nm
+            Case GetComboC().Name
+                ' The edited text goes to whichever text label is selected in the other list, not
+                ' to a fixed label.
+                Plot.Legend.TLab(ItemIndexMap(GetCheckedListBoxNc1().SelectedIndex + 1)).TxT.Text = GetComboC().Text
+            Case GetComboBox9().Name
+                Plot.Axis(0).Label.Text = GetComboBox9().Text
+            Case GetComboBoxNc22().Name
+                Plot.Axis(1).Label.Text = GetComboBoxNc22().Text
+            Case GetComboBox10().Name
+                Plot.Axis(3).Label.Text = GetComboBox10().Text
+            Case GetComboBoxNc1().Name
+                Plot.Axis(2).Label.Text = GetComboBoxNc1().Text
+            Case GetComboBoxSlot45().Name
+                Plot.Axis(4).Label.Text = GetComboBoxSlot45().Text
+            Case GetComboBox8().Name
+                Plot.Labs.Title1(3).Text = GetComboBox8().Text
+            Case GetComboBox72().Name
+                Plot.Labs.Title2(3).Text = GetComboBox72().Text
+            Case GetComboBox6().Name
+                Plot.Labs.Title1(2).Text = GetComboBox6().Text
+            Case GetComboBox53().Name
+                Plot.Labs.Title2(2).Text = GetComboBox53().Text
+            Case GetComboBox43().Name
+                Plot.Legend.Label.Text = GetComboBox43().Text
+            Case GetComboBoxNc5().Name
+                Plot.Legend.Label2.Text = GetComboBoxNc5().Text
+            Case GetComboBoxFourth().Name
+                ' Axes 2 and 3 share one reference maximum. Axis 3 copies from axis 2 after the
+                ' assignment, so both end up with the same stored value.
+                Plot.Axis(2).Ref.MaxHold = GetComboBoxFourth().Text
+                Plot.Axis(3).Ref.MaxHold = Plot.Axis(2).Ref.MaxHold
+            Case GetComboBoxFifth().Name
+                Plot.Axis(2).Ref.MinHold = GetComboBoxFifth().Text
+                Plot.Axis(3).Ref.MinHold = Plot.Axis(2).Ref.MinHold
+            Case GetComboBoxSixth().Name
+                Plot.Axis(0).Ref.MaxHold = GetComboBoxSixth().Text
+                ' Axes 0 and 1 are paired the same way. Axis 4 keeps its own reference values.
+                Plot.Axis(1).Ref.MaxHold = Plot.Axis(0).Ref.MaxHold
+            Case GetComboBoxSeventh().Name
+                Plot.Axis(0).Ref.MinHold = GetComboBoxSeventh().Text
+                Plot.Axis(1).Ref.MinHold = Plot.Axis(0).Ref.MinHold
+            Case GetComboBoxNc6().Name
+                Plot.Axis(4).Ref.MaxHold = GetComboBoxNc6().Text
+            Case GetComboBoxNc8().Name
+                Plot.Axis(4).Ref.MinHold = GetComboBoxNc8().Text
+            ' Either box of a pair rebuilds the whole crossing string from both boxes, joined by
+            ' string-table entry 78222. Editing one half therefore keeps the other half.
+            Case GetComboBoxEleventh().Name, GetComboBox3().Name
+                Plot.Axis(2).CrossesAxis = GetComboBoxEleventh().Text & StringTable.ReadString(78222) & GetComboBox3().Text
+            Case GetComboBoxTenth().Name, GetComboBox22().Name
+                Plot.Axis(3).CrossesAxis = GetComboBoxTenth().Text & StringTable.ReadString(78222) & GetComboBox22().Text
+            Case GetComboBoxEighth().Name, GetComboBox4().Name
+                Plot.Axis(0).CrossesAxis = GetComboBoxEighth().Text & StringTable.ReadString(78222) & GetComboBox4().Text
+            Case GetComboBoxNinth().Name, GetComboBox52().Name
+                Plot.Axis(1).CrossesAxis = GetComboBoxNinth().Text & StringTable.ReadString(78222) & GetComboBox52().Text
+            Case GetComboBoxSlot40().Name, GetComboBoxNC108().Name
+                Plot.Axis(4).CrossesAxis = GetComboBoxSlot40().Text & StringTable.ReadString(78222) & GetComboBoxNC108().Text
+            Case GetComboBoxThirteenth().Name
+                ' The flag is set before CDbl runs. If the text is not numeric, such as empty
+                ' text, CDbl throws. The flag stays set, the limit keeps its old value, and no
+                ' redraw happens.
+                _extentDirty = 1
+                Plot.Limits.XMin = CDbl(GetComboBoxThirteenth().Text)
+            Case GetComboBoxTwelfth().Name
+                _extentDirty = 1
+                Plot.Limits.XMax = CDbl(GetComboBoxTwelfth().Text)
+            Case GetLegendComboBox().Name
+                _extentDirty = 1
+                Plot.Limits.YMin = CDbl(GetLegendComboBox().Text)
+            Case GetAxisComboBox().Name
+                _extentDirty = 1
+                Plot.Limits.YMax = CDbl(GetAxisComboBox().Text)
+            Case GetComboBox022().Name
+                _extentDirty = 1
+                Plot.Limits.ZMin = CDbl(GetComboBox022().Text)
+            Case GetComboBox032().Name
+                _extentDirty = 1
+                Plot.Limits.ZMax = CDbl(GetComboBox032().Text)
+        End Select
+        ' Every accepted edit redraws immediately, including edits from boxes that match no case.
+        RedrawChart(False)
+    End Sub
+
+    ''' <summary>
+    ''' ItemCheck fires before the box changes its check state, so the new state comes from
+    ''' e.NewValue and not from the list.
+    ''' </summary>
+    Private Sub LegendItemCheck(ByVal d As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs)
+
+        Dim s$
+        Dim i%, k%, j%
+
+        s = CType(d, System.Windows.Forms.CheckedListBox).Name
+        Select Case s
+            Case GetCheckedListBoxNc4().Name
+                With Plot.Legend
+                    ' GroupOrder maps a list row to its group label.
+                    With .GLab(.GroupOrder(e.Index + 1))
+                        ' The edit panel is enabled only while its item is shown or active.
+                        If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
+                            .Show = 0
+                            GetPanelL().Enabled = False
+                        Else
+                            .Show = 1
+                            GetPanelL().Enabled = True
+                        End If
+                    End With
+                End With
+                RedrawChart(False)
+            Case GetCheckedListBoxNc1().Name
+                i = ItemIndexMap(e.Index + 1)
+                With Plot.Legend
+                    ' A mapped index of 0 or above the count means the row has no legend entry. It
+                    ' is skipped without a redraw.
+                    If i <= .NumTLab And i > 0 Then
+                        With .TLab(i)
+                            If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
+                                .Show = 0
+                                GetPanelK().Enabled = False
+                                GetPanelNc7().Enabled = False
+                            Else
+                                .Show = 1
+                                GetPanelK().Enabled = True
+                                GetPanelNc7().Enabled = True
+                            End If
+                        End With
+                        RedrawChart(False)
+                    End If
+                End With
+            Case GetCheckedListBoxNc3().Name
+                k = _vertLabIndex(e.Index + 1)
+                With Plot.Legend
+                    If k <= .NumVLab And k > 0 Then
+                        With .VLab(k)
+                            If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
+                                .Show = 0
+                                GetPanelP().Enabled = False
+                            Else
+                                .Show = 1
+                                GetPanelP().Enabled = True
+                            End If
+                        End With
+                        RedrawChart(False)
+                    End If
+                End With
+
+            Case GetCheckedListBoxNc2().Name
+                j = _intArray2(e.Index + 1)
+                With Plot.Legend
+                    If j <= .NumSLab And j > 0 Then
+                        With .SLab(j)
+                            If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
+                                .Show = 0
+                                GetPanel062().Enabled = False
+                            Else
+                                .Show = 1
+                                GetPanel062().Enabled = True
+                            End If
+                        End With
+                        RedrawChart(False)
+                    End If
+                End With
+            Case GetCheckedListBoxNc5().Name
+                With Plot.Line(e.Index + 1)
+                    If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
+                        .Active = 0
+                        get_Panel2().Enabled = False
+                    Else
+                        .Active = 1
+                        get_Panel2().Enabled = True
+                    End If
+                End With
+                ' The legend list is rebuilt because it depends on which lines are active.
+                FillLegendList(Plot.NumLines - 1)
+                RedrawChart(False)
+            Case GetCheckedListBoxNc6().Name
+                With Plot.ExtraSymbols.Ref(e.Index + 1)
+                    If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
+                        .Active = 0
+                        get_Panel5().Enabled = False
+                    Else
+                        .Active = 1
+                        get_Panel5().Enabled = True
+                    End If
+                End With
+                ' Symbol legend entries follow the active reference symbols, so they are refreshed
+                ' before the redraw.
+                UpdateLegendSlabs()
+                RedrawChart(False)
+            Case GetCheckedListBoxNc7().Name
+                With Plot.Labs.Comments(e.Index + 1)
+                    If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
+                        .Active = 0
+                        get_Panel4().Enabled = False
+                    Else
+                        .Active = 1
+                        get_Panel4().Enabled = True
+                    End If
+                End With
+                RedrawChart(False)
+        End Select
+
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,171 @@
+Imports RenlevoControls
+Imports Reporting
+
+Namespace ZENDEZO
+Partial Public NotInheritable Class ScatterPlot3DFrm
+	Inherits Form
+
+#Region " Write to Output File "
+
+	Private Sub ExportDataClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+		Dim oSave As SaveFileDialog = New SaveFileDialog
+		With oSave
+			.Filter = StringTable.ReadString(348184)
+			.Title = StringTable.ReadString(348354)
+			.FileName = StringTable.ReadString(348423) & CStr(GlobalSettings.MinimumTrialCount)
+			.InitialDirectory = GlobalSettings.CategoryNameFormat
+			If .ShowDialog() = DialogResult.OK Then
+				GlobalSettings.CategoryNameFormat = PathHelper.GetDirectoryPath(.FileName)
+				' The counter goes up only when a file is saved, so the next default name gets a
+				' new number, for example 3 then 4.
+				GlobalSettings.MinimumTrialCount = GlobalSettings.MinimumTrialCount + 1
+				' False overwrites an existing file instead of appending to it.
+				Dim fileWriter As System.IO.StreamWriter = New System.IO.StreamWriter(oSave.FileName, False)
+				fileWriter.Write(FormatTextConverter.FormatText(Plot.SaveSettings()))
+				fileWriter.Close()
+			End If
+		End With
+	End Sub
+
+
+	Private Sub OkClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+		' The caller reads _flag1 after Close to tell OK from Cancel. Closing the window another
+		' way leaves it unchanged.
+		_flag1 = False
+		' The settings are captured before Close so the caller receives them.
+		_plotSettings.InString = Plot.SaveSettings()
+		Me.Close()
+	End Sub
+
+
+	Private Sub CancelClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+		_flag1 = True
+		Me.Close()
+	End Sub
+
+
+	Private Sub OpenHelpClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+		Dim helpString As String = StringTable.ReadString(158889)
+		Dim rootDir As Integer = 0
+		HelpLauncher.OpenHelpTopic(helpString, rootDir)
+	End Sub
+
+
+	Private Sub OpenGuideClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+		Dim helpString As String = StringTable.ReadString(55222)
+		Dim rootDir As Integer = 0
+		HelpLauncher.OpenHelpTopic(helpString, rootDir)
+	End Sub
+
+
+	''' <summary>
+	''' Finds the plot line that belongs to the sender by its control name, draws the preview and
+	''' stores the button back. Only the grid cases copy the style onto a second axis.
+	''' </summary>
+	Private Sub OnSplitButtonSelected(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+		Dim SenderInt As SplitButton = eventSender
+		' SelectedIndex counts from zero and line styles from one, so the first list item gives
+		' style 1.
+		Dim Index As Integer = SenderInt.SelectedIndex + 1
+		Dim sName As String = SenderInt.Name
+		Dim button As SplitButton
+		Select Case sName
+			Case GetSplitButton022().Name
+				button = GetSplitButton022()
+				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.PlotData.BackgroundFrame)
+				SetSplitButton02(button)
+			Case GetSplitButton1().Name
+				button = GetSplitButton1()
+				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Line45.Line)
+				SetSplitButton1(button)
+			Case GetSplitButton01().Name
+				button = GetSplitButton01()
+				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Axis(0).Line)
+				SetSplitButton012(button)
+			Case GetSplitButton12().Name
+				button = GetSplitButton12()
+				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Axis(1).Line)
+				SetSplitButton12(button)
+			Case GetSplitButton23().Name
+				button = GetSplitButton23()
+				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Axis(3).Line)
+				SetSplitButton2(button)
+			Case GetSplitButton023().Name
+				button = GetSplitButton023()
+				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Axis(2).Line)
+				SetSplitButton022(button)
+			Case GetSplitButtonSlot39().Name
+				button = GetSplitButtonSlot39()
+				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Axis(4).Line)
+				SetSplitButtonSlot39(button)
+			Case GetSplitButton().Name
+				button = GetSplitButton()
+				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Legend.Frame)
+				SetSplitButton(button)
+			Case GetSplitButton04().Name
+				button = GetSplitButton04()
+				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Axis(0).GridMajor.Line)
+				SetSplitButton04(button)
+				' Axis 1's major grid takes axis 0's line as it stands after the call above, so
+				' one button styles both grids. Keep this after that call.
+				Plot.Axis(1).GridMajor.Line = Plot.Axis(0).GridMajor.Line.Clone
+			Case GetSplitButton03().Name
+				button = GetSplitButton03()
+				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Axis(0).GridMinor.Line)
+				SetSplitButton032(button)
+				' Axis 1's minor grid follows axis 0's minor grid, copied after the call above.
+				Plot.Axis(1).GridMinor.Line = Plot.Axis(0).GridMinor.Line.Clone
+			Case GetSplitButton06().Name
+				button = GetSplitButton06()
+				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Axis(2).GridMajor.Line)
+				SetSplitButton06(button)
+				' Axis 3's major grid follows axis 2 in the same way, and must also come after the
+				' call above.
+				Plot.Axis(3).GridMajor.Line = Plot.Axis(2).GridMajor.Line.Clone
+			Case GetSplitButton05().Name
+				button = GetSplitButton05()
+				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Axis(2).GridMinor.Line)
+				SetSplitButton05(button)
+				' Axis 3's minor grid follows axis 2's minor grid, copied after the call above.
+				Plot.Axis(3).GridMinor.Line = Plot.Axis(2).GridMinor.Line.Clone
+			Case GetSplitButton24().Name
+				button = GetSplitButton24()
+				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Axis(4).GridMajor.Line)
+				SetSplitButton25(button)
+			Case GetSplitButton22().Name
+				button = GetSplitButton22()
+				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Axis(4).GridMinor.Line)
+				SetSplitButton23(button)
+			Case GetSplitButton02().Name
+				button = GetSplitButton02()
+				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Wall(0).Line)
+				SetSplitButton033(button)
+			Case GetSplitButton94().Name
+				button = GetSplitButton94()
+				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Wall(1).Line)
+				SetSplitButton95(button)
+			Case GetSplitButton70().Name
+				button = GetSplitButton70()
+				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Wall(2).Line)
+				SetSplitButton71(button)
+			Case GetSplitButton54().Name
+				button = GetSplitButton54()
+				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Wall(3).Line)
+				SetSplitButton55(button)
+			Case GetSplitButton26().Name
+				button = GetSplitButton26()
+				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Wall(4).Line)
+				SetSplitButton27(button)
+			Case GetSplitButton42().Name
+				button = GetSplitButton42()
+				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Wall(5).Line)
+				SetSplitButton43(button)
+		End Select
+		' Redraws once after any branch, even when no name matched.
+		RedrawChart(False)
+	End Sub
+
+#End Region
+
+End Class
+End Namespace

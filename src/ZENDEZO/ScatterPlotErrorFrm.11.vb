@@ -1,0 +1,323 @@
+Imports System.IO
+Imports RenlevoControls
+Imports Reporting
+
+Namespace ZENDEZO
+Partial Public NotInheritable Class ScatterPlotErrorFrm
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' One handler serves every combo box and dispatches on the sender's control name. Most cases
+    ''' store SelectedIndex directly, so item order in each combo must match the numbering of the
+    ''' setting it feeds.
+    ''' </summary>
+    Private Sub ComboSelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        ' Selection events can fire while the form is still being built, before any settings are
+        ' in place, so nothing is stored until loading has finished.
+        If Not _isLoaded Then
+            Exit Sub
+        End If
+
+        With CType(sender, System.Windows.Forms.ComboBox)
+            Select Case .Name
+                Case CType(GetCombo01(), Control).Name
+                    _scatterPlot.YErrBar.Direction = CType(GetCombo01(), ComboBox).SelectedIndex
+                Case CType(GetCombo9(), Control).Name
+                    _scatterPlot.XErrBar.Direction = CType(GetCombo9(), ComboBox).SelectedIndex
+                Case CType(GetCombo08(), Control).Name
+                    _scatterPlot.YErrBar.CenterType = CType(GetCombo08(), ComboBox).SelectedIndex
+                    ' A non-zero _loadingFlag means the form is being filled from stored settings.
+                    ' The layout is rebuilt only for changes the user makes.
+                    If _loadingFlag = 0 Then
+                        ApplyErrorBarLayout(0)
+                    End If
+                Case CType(GetCombo09(), Control).Name
+                    _scatterPlot.XErrBar.CenterType = CType(GetCombo09(), ComboBox).SelectedIndex
+                    If _loadingFlag = 0 Then
+                        ApplyErrorBarLayout(1)
+                    End If
+                Case CType(GetCombo10(), Control).Name
+                    _scatterPlot.YErrBar.RawDataLoc = CType(GetCombo10(), ComboBox).SelectedIndex
+                    ' One combo sets the raw data location for both the Y and X error bars.
+                    _scatterPlot.XErrBar.RawDataLoc = CType(GetCombo10(), ComboBox).SelectedIndex
+                Case CType(GetCombo06(), Control).Name
+                    _scatterPlot.YErrBar.ErrorBarType = CType(GetCombo06(), ComboBox).SelectedIndex
+                    If _scatterPlot.YErrBar.CenterType = 0 Then
+                        ' Setting the median combo below re-enters this handler. The flag is
+                        ' forced to 1 so that nested call does not rebuild the layout, then put
+                        ' back to its earlier value so an outer load stays suppressed.
+                        Dim OldSetting As Object = _loadingFlag
+                        _loadingFlag = 1
+                        ' Only error bar types 3 and 4 sync the median combo: 3 selects index 0
+                        ' and 4 selects index 1. Other types leave it as it is.
+                        Select Case _scatterPlot.YErrBar.ErrorBarType
+                            Case 3
+                                CType(GetCombo15(), ComboBox).SelectedIndex = 0
+                            Case 4
+                                CType(GetCombo15(), ComboBox).SelectedIndex = 1
+                        End Select
+                        _loadingFlag = OldSetting
+                    End If
+                    If _loadingFlag = 0 Then
+                        ApplyErrorBarLayout(0)
+                    End If
+                Case CType(GetCombo03(), Control).Name
+                    _scatterPlot.XErrBar.ErrorBarType = CType(GetCombo03(), ComboBox).SelectedIndex
+                    If _scatterPlot.XErrBar.CenterType = 0 Then
+                        Dim OldSetting As Object = _loadingFlag
+                        _loadingFlag = 1
+                        Select Case _scatterPlot.XErrBar.ErrorBarType
+                            Case 3
+                                CType(GetCombo16(), ComboBox).SelectedIndex = 0
+                            Case 4
+                                CType(GetCombo16(), ComboBox).SelectedIndex = 1
+                        End Select
+                        _loadingFlag = OldSetting
+                    End If
+                    If _loadingFlag = 0 Then
+                        ApplyErrorBarLayout(1)
+                    End If
+                Case CType(GetCombo15(), Control).Name
+                    _scatterPlot.YErrBar.ErrorBarTypeMedian = CType(GetCombo15(), ComboBox).SelectedIndex
+                    If _loadingFlag = 0 Then
+                        ApplyErrorBarLayout(0)
+                    End If
+                Case CType(GetCombo16(), Control).Name
+                    _scatterPlot.XErrBar.ErrorBarTypeMedian = CType(GetCombo16(), ComboBox).SelectedIndex
+                    If _loadingFlag = 0 Then
+                        ApplyErrorBarLayout(1)
+                    End If
+                Case CType(GetCombo2(), Control).Name
+                    _scatterPlot.ConnFill.FillDirection = CType(GetCombo2(), ComboBox).SelectedIndex
+                Case CType(GetCombo4(), Control).Name
+                    _scatterPlot.RegFill.FillDirection = CType(GetCombo4(), ComboBox).SelectedIndex
+                Case CType(GetCombo1(), Control).Name
+                    _scatterPlot.LoessFill.FillDirection = CType(GetCombo1(), ComboBox).SelectedIndex
+                Case CType(GetCombo5(), Control).Name
+                    _scatterPlot.MedSmoothFill.FillDirection = CType(GetCombo5(), ComboBox).SelectedIndex
+                Case CType(GetCombo3(), Control).Name
+                    _scatterPlot.PolyFill.FillDirection = CType(GetCombo3(), ComboBox).SelectedIndex
+                Case CType(GetCombo7(), Control).Name
+                    _scatterPlot.Line45FillDirection = CType(GetCombo7(), ComboBox).SelectedIndex
+                Case CType(GetCombo6(), Control).Name
+                    _scatterPlot.SplineFill.FillDirection = CType(GetCombo6(), ComboBox).SelectedIndex
+                Case CType(GetComboBox222(), Control).Name
+                    _scatterPlot.ConnLine.Option1 = CType(GetComboBox222(), ComboBox).SelectedIndex
+                Case CType(GetComboBox52(), Control).Name
+                    _scatterPlot.Legend.VLabColorSource = CType(GetComboBox52(), ComboBox).SelectedIndex
+                Case CType(GetComboBoxNcSlot2(), Control).Name
+                    _scatterPlot.Legend.VLabWidthSource = CType(GetComboBoxNcSlot2(), ComboBox).SelectedIndex
+                    ' A width source of 0 disables this panel, and any other value enables it.
+                    If _scatterPlot.Legend.VLabWidthSource = 0 Then
+                        CType(GetPanelNcSlot9(), Control).Enabled = False
+                    Else
+                        CType(GetPanelNcSlot9(), Control).Enabled = True
+                    End If
+                Case CType(GetComboBoxNcSlot1(), Control).Name
+                    _scatterPlot.Legend.SLabColorSource = CType(GetComboBoxNcSlot1(), ComboBox).SelectedIndex
+                Case CType(GetScaleComboBox(), Control).Name
+                    _scatterPlot.Legend.ActiveOnlyIfMultiGroups = CType(GetScaleComboBox(), ComboBox).SelectedIndex
+                Case CType(GetComboBoxControl94(), Control).Name
+                    ' The group table is read one past the list index, so list row 0 maps to
+                    ' _groupIndexes(1). With no row selected, the index is -1 and element 0 is
+                    ' read.
+                    Dim LGrpNo As Integer = _groupIndexes(get_CheckedList1().SelectedIndex + 1)
+                    With _scatterPlot.Legend.TLab(LGrpNo)
+                        .ShowSymbols = CType(GetComboBoxControl94(), ComboBox).SelectedIndex
+                    End With
+                Case CType(GetComboBoxControl100(), Control).Name
+                    Dim LGrpNo As Integer = _groupIndexes(get_CheckedList1().SelectedIndex + 1)
+                    With _scatterPlot.Legend.TLab(LGrpNo)
+                        .LabelOrder = CType(GetComboBoxControl100(), ComboBox).SelectedIndex
+                    End With
+                Case CType(get_ComboBox1(), Control).Name
+                    _scatterPlot.Legend.EntryDirection = CType(get_ComboBox1(), ComboBox).SelectedIndex
+                Case CType(GetComboBoxControl106(), Control).Name
+                    _scatterPlot.Legend.NumColumns = CType(GetComboBoxControl106(), ComboBox).SelectedIndex
+                Case CType(GetComboBox32(), Control).Name
+                    _scatterPlot.Legend.TLabColorSource = CType(GetComboBox32(), ComboBox).SelectedIndex
+                Case CType(GetComboBox2(), Control).Name
+                    _scatterPlot.Legend.TLabWidthSource = CType(GetComboBox2(), ComboBox).SelectedIndex
+                    If _scatterPlot.Legend.TLabWidthSource = 0 Then
+                        CType(GetPanel62(), Control).Enabled = False
+                    Else
+                        CType(GetPanel62(), Control).Enabled = True
+                    End If
+                Case CType(GetComboBox1(), Control).Name
+                    _scatterPlot.Legend.GLabColorSource = CType(GetComboBox1(), ComboBox).SelectedIndex
+                Case CType(GetComboBoxControl48(), Control).Name
+                    _scatterPlot.Legend.GLabUseActualSymSize = CType(GetComboBoxControl48(), ComboBox).SelectedIndex
+                Case CType(GetComboBoxControl52(), Control).Name
+                    ' Input type 4 stores the index as is. Any other type remaps the list order,
+                    ' so index 1 stores 3 and index 6 stores 2. An index outside 0 to 6 leaves the
+                    ' stored value unchanged.
+                    Select Case ScatterPlotIn.SPL.ProcDataInputType
+                        Case 4
+                            _scatterPlot.Legend.GLabSymDisplayType = CType(GetComboBoxControl52(), ComboBox).SelectedIndex
+                        Case Else
+                            Select Case CType(GetComboBoxControl52(), ComboBox).SelectedIndex
+                                Case 0
+                                    _scatterPlot.Legend.GLabSymDisplayType = 0
+                                Case 1
+                                    _scatterPlot.Legend.GLabSymDisplayType = 3
+                                Case 2
+                                    _scatterPlot.Legend.GLabSymDisplayType = 5
+                                Case 3
+                                    _scatterPlot.Legend.GLabSymDisplayType = 1
+                                Case 4
+                                    _scatterPlot.Legend.GLabSymDisplayType = 4
+                                Case 5
+                                    _scatterPlot.Legend.GLabSymDisplayType = 6
+                                Case 6
+                                    _scatterPlot.Legend.GLabSymDisplayType = 2
+                            End Select
+                    End Select
+                Case CType(GetComboBoxControl80(), Control).Name
+                    _scatterPlot.Legend.SLabUseActualSymSize = CType(GetComboBoxControl80(), ComboBox).SelectedIndex
+                Case CType(GetComboBoxControl76(), Control).Name
+                    _scatterPlot.Legend.SLabDisplayAsSquares = CType(GetComboBoxControl76(), ComboBox).SelectedIndex
+                Case CType(GetComboBoxControl44(), Control).Name
+                    _scatterPlot.Legend.VertSpacingType = CType(GetComboBoxControl44(), ComboBox).SelectedIndex
+                Case CType(GetComboBox02(), Control).Name
+                    With _scatterPlot.Axis(2)
+                        .LogBaseId = CType(GetComboBox02(), ComboBox).SelectedIndex
+                    End With
+                    ' Axes 2 and 3 always share log base and format, as do axes 0 and 1 below.
+                    ' Only the first axis of each pair is read from the combo.
+                    _scatterPlot.Axis(3).LogBaseId = _scatterPlot.Axis(2).LogBaseId
+                Case CType(GetComboBox03(), Control).Name
+                    With _scatterPlot.Axis(2)
+                        .LogFormat = CType(GetComboBox03(), ComboBox).SelectedIndex
+                    End With
+                    _scatterPlot.Axis(3).LogFormat = _scatterPlot.Axis(2).LogFormat
+                Case CType(GetComboBox01(), Control).Name
+                    ApplyAxisScale(0)
+                Case CType(GetComboBox3(), Control).Name
+                    With _scatterPlot.Axis(0)
+                        .LogBaseId = CType(GetComboBox3(), ComboBox).SelectedIndex
+                    End With
+                    _scatterPlot.Axis(1).LogBaseId = _scatterPlot.Axis(0).LogBaseId
+                Case CType(GetComboBox42(), Control).Name
+                    With _scatterPlot.Axis(0)
+                        .LogFormat = CType(GetComboBox42(), ComboBox).SelectedIndex
+                    End With
+                    _scatterPlot.Axis(1).LogFormat = _scatterPlot.Axis(0).LogFormat
+                Case CType(GetComboBox22(), Control).Name
+                    ApplyAxisScale(1)
+                Case CType(GetCombo8(), Control).Name
+                    _scatterPlot.DataLabelPosition = CType(GetCombo8(), ComboBox).SelectedIndex
+            End Select
+            ' Rendering starts after every change that gets past the _isLoaded check, including
+            ' the ones made while _loadingFlag is set.
+            StartRenderWorker()
+        End With
+    End Sub
+
+    Private Sub RefreshPlotClick(ByVal sender As Object, ByVal e As EventArgs)
+        ' Pending messages are handled first so the window is up to date before the wait cursor
+        ' appears.
+        System.Windows.Forms.Application.DoEvents()
+        Cursor.Current = Cursors.WaitCursor
+        ' Order matters here: apply the sub-type, rescale the axes, relabel, and only then refill
+        ' the controls so they show the recomputed settings.
+        _scatterPlot.ApplyPlotSubType(ScatterPlotIn.SPL.PlotSubType)
+        AxisHelper.ReScalePlot(_scatterPlot.Axis, ScatterPlotIn.SPL.Labels)
+        ApplyPlotSubTypeLabels()
+        ' Suppresses the layout rebuilds in ComboSelectionChanged while the controls are being
+        ' set.
+        _loadingFlag = 1
+        PopulateFormFromSettings() 'populates form off saved settings
+        _loadingFlag = 0
+        Cursor.Current = Cursors.Default
+        StartRenderWorker()
+    End Sub
+
+    Private Sub OpenDataFileClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        'Open the selected file
+        Dim Fd As OpenFileDialog = New OpenFileDialog()
+        Dim Stream As StreamReader
+        Dim Text As String
+
+        With Fd
+            .Filter = StringTable.ReadString(352862)
+            .Title = StringTable.ReadString(352994)
+            .InitialDirectory = GlobalSettings.CategoryNameFormat
+            If .ShowDialog() = Windows.Forms.DialogResult.OK Then
+                ' The chosen folder is remembered and used as the starting folder by both the open
+                ' and save dialogs.
+                GlobalSettings.CategoryNameFormat = PathHelper.FilePathGet(.FileName)
+                Stream = New StreamReader(.FileName)
+                Text = Stream.ReadToEnd
+
+                _scatterPlot.PlotSubType = ScatterPlotIn.SPL.PlotSubType    'needed in case save & loaded from different series plot window (line vs bar)
+                ' Settings are loaded from the text read above, so the form is refilled only after
+                ' the new values are in _scatterPlot.
+                _scatterPlot.LoadSettings(FormatTextConverter.StringToStream(Text))
+                _loadingFlag = 1
+                PopulateFormFromSettings()
+                _loadingFlag = 0
+                StartRenderWorker()
+                Stream.Close()
+            End If
+        End With
+    End Sub
+
+#Disable Warning IDE1006 ' Naming Styles
+    Private Sub SaveDataFileClick(ByVal sender As Object, ByVal e As System.EventArgs)
+#Enable Warning IDE1006 ' Naming Styles
+        Dim F1 As New SaveFileDialog()
+        With F1
+            .Filter = StringTable.ReadString(352862)
+            .Title = StringTable.ReadString(353091)
+            ' The default file name ends in a counter. The counter rises only after a confirmed
+            ' save, so a cancelled dialog offers the same name next time.
+            .FileName = StringTable.ReadString(353186) & CStr(GlobalSettings.MinimumTrialCount)
+            .InitialDirectory = GlobalSettings.CategoryNameFormat
+            If .ShowDialog() = Windows.Forms.DialogResult.OK Then
+                GlobalSettings.CategoryNameFormat = PathHelper.FilePathGet(.FileName)
+                GlobalSettings.MinimumTrialCount = GlobalSettings.MinimumTrialCount + 1
+                Dim Stream As StreamWriter = New StreamWriter(F1.FileName, False)
+                Stream.Write(FormatTextConverter.StreamToString(_scatterPlot.SerializeWithErrorBars()))
+                Stream.Close()
+            End If
+        End With
+    End Sub
+
+#Disable Warning IDE1006 ' Naming Styles
+    Private Sub OkClick(ByVal sender As Object, ByVal e As System.EventArgs)
+#Enable Warning IDE1006 ' Naming Styles
+        _dialogAccepted = False
+        ' Only this path writes the edited settings back into ScatterPlotIn.InString. Cancel
+        ' leaves InString as it was.
+        ScatterPlotIn.InString = _scatterPlot.SerializeWithErrorBars()
+        Me.Close()
+    End Sub
+
+#Disable Warning IDE1006 ' Naming Styles
+    Private Sub CancelClick(ByVal sender As Object, ByVal e As System.EventArgs)
+#Enable Warning IDE1006 ' Naming Styles
+        _dialogAccepted = True
+        Me.Close()
+    End Sub
+
+#Disable Warning IDE1006 ' Naming Styles
+    Private Sub ShowHelpClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+#Enable Warning IDE1006 ' Naming Styles
+        HelpLauncher.OpenHelpTopic(StringTable.ReadString(158889), 0)
+    End Sub
+
+#Disable Warning IDE1006 ' Naming Styles
+    Private Sub ShowHelpAltClick(ByVal sender As Object, ByVal e As System.EventArgs)
+#Enable Warning IDE1006 ' Naming Styles
+        HelpLauncher.OpenHelpTopic(StringTable.ReadString(55222), 0)
+    End Sub
+
+#Disable Warning IDE1006 ' Naming Styles
+    Private Sub SplitButtonClick(ByVal sender As Object, ByVal e As System.EventArgs)
+#Enable Warning IDE1006 ' Naming Styles
+        Dim SPB As RenlevoControls.SplitButton = CType(sender, RenlevoControls.SplitButton)
+        PlotRenderer3.ConfigureSplitButton(SPB)
+    End Sub
+
+End Class
+End Namespace

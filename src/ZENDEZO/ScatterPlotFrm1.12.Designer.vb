@@ -1,0 +1,35 @@
+Namespace ZENDEZO
+Partial NotInheritable Class ScatterPlotFrm1
+    Inherits Form
+
+    Friend WithEvents btnLegendTitleFontRefSym As RenlevoControls.ButtonNC
+    Friend WithEvents textBoxLegendTitleRefSym As RenlevoControls.TextBoxNC
+    Friend WithEvents checkLegendTitleRefSym As RenlevoControls.CheckBoxNC
+    Friend WithEvents btnDataTicksBottom As RenlevoControls.ButtonNC
+    Friend WithEvents btnDataTicksRight As RenlevoControls.ButtonNC
+    Friend WithEvents btnDataRefLinesBottom As RenlevoControls.ButtonNC
+    Friend WithEvents btnDataRefLinesRight As RenlevoControls.ButtonNC
+    Friend WithEvents btnDataRefLinesTop As RenlevoControls.ButtonNC
+    Friend WithEvents btnDataRefLinesLeft As RenlevoControls.ButtonNC
+    Friend WithEvents btnDataBarsBottom As RenlevoControls.ButtonNC
+    Friend WithEvents btnDataBarsTop As RenlevoControls.ButtonNC
+    Friend WithEvents btnDataBarsLeft As RenlevoControls.ButtonNC
+    Friend WithEvents btnDataBarsRight As RenlevoControls.ButtonNC
+    Friend WithEvents btnBoxPlotVert As RenlevoControls.ButtonNC
+    Friend WithEvents btnBoxPlotHort As RenlevoControls.ButtonNC
+    Friend WithEvents btnDotPlotHort As RenlevoControls.ButtonNC
+    Friend WithEvents btnDotPlotVert As RenlevoControls.ButtonNC
+    Friend WithEvents btnHistoHort As RenlevoControls.ButtonNC
+    Friend WithEvents checkHistoVert As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkHistoHort As RenlevoControls.CheckBoxNC
+    Friend WithEvents btnHistoVert As RenlevoControls.ButtonNC
+    Friend WithEvents btnDTraceHort As RenlevoControls.ButtonNC
+    Friend WithEvents btnDTraceVert As RenlevoControls.ButtonNC
+    Friend WithEvents checkDTraceVert As RenlevoControls.CheckBoxNC
+    Friend WithEvents checkDTraceHort As RenlevoControls.CheckBoxNC
+    Friend WithEvents btnOrderDownVert As RenlevoControls.ButtonNC
+    Friend WithEvents btnOrderUpVert As RenlevoControls.ButtonNC
+    Friend WithEvents listBoxBorderOrderVert As RenlevoControls.ListBoxNC
+
+End Class
+End Namespace

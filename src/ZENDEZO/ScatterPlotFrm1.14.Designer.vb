@@ -1,0 +1,74 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class ScatterPlotFrm1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btnConBandFillFmt As RenlevoControls.ButtonNC
+
+    Friend WithEvents checkConBandFill As RenlevoControls.CheckBoxNC
+
+    Friend WithEvents btnPlFillFmt As RenlevoControls.ButtonNC
+
+    Friend WithEvents btnClFillFmt As RenlevoControls.ButtonNC
+
+    Friend WithEvents checkClFill As RenlevoControls.CheckBoxNC
+
+    Friend WithEvents checkPlFill As RenlevoControls.CheckBoxNC
+
+    Friend WithEvents spinAlphaPl As RenlevoControls.SpinBoxNC
+
+    Friend WithEvents spinNumCalc As RenlevoControls.SpinBoxNC
+
+    Friend WithEvents spinAlphaCl As RenlevoControls.SpinBoxNC
+
+    Friend WithEvents spinAlphaConBand As RenlevoControls.SpinBoxNC
+
+    Friend WithEvents spinAlphaProbEllip As RenlevoControls.SpinBoxNC
+
+    Friend WithEvents btnRobRegQ As RenlevoControls.ButtonNC
+
+    Friend WithEvents checkRobRegM As RenlevoControls.CheckBoxNC
+
+    Friend WithEvents checkRobRegQ As RenlevoControls.CheckBoxNC
+
+    Friend WithEvents btnRobRegM As RenlevoControls.ButtonNC
+
+    Friend WithEvents spinPolyOrder As RenlevoControls.SpinBoxNC
+
+    Friend WithEvents dropDownConnectionOrder As RenlevoControls.ComboBoxNC
+
+    Friend WithEvents spinRowsInSmooth As RenlevoControls.SpinBoxNC
+
+    Friend WithEvents spinLoessRobIter As RenlevoControls.SpinBoxNC
+
+    Friend WithEvents spinCalcFracLoess As RenlevoControls.SpinBoxNC
+
+    Friend WithEvents spinNumCalcLoess As RenlevoControls.SpinBoxNC
+
+    Friend WithEvents checkRemoveIntercept As RenlevoControls.CheckBoxNC
+
+    Friend WithEvents btnLinRegYxFillFmt As RenlevoControls.ButtonNC
+
+    Friend WithEvents checkLinRegYxFill As RenlevoControls.CheckBoxNC
+
+    Friend WithEvents btnMedSmoothFill As RenlevoControls.ButtonNC
+
+    Friend WithEvents checkMedSmoothFill As RenlevoControls.CheckBoxNC
+
+    Friend WithEvents btnSplineFill As RenlevoControls.ButtonNC
+
+    Friend WithEvents checkSplineFill As RenlevoControls.CheckBoxNC
+
+    Friend WithEvents btnLoessFill As RenlevoControls.ButtonNC
+
+    Friend WithEvents checkLoessFill As RenlevoControls.CheckBoxNC
+
+    Friend WithEvents btnPolyFill As RenlevoControls.ButtonNC
+
+    Friend WithEvents checkPolyFill As RenlevoControls.CheckBoxNC
+
+    Friend WithEvents btnConnectFill As RenlevoControls.ButtonNC
+
+    Friend WithEvents checkConnectFill As RenlevoControls.CheckBoxNC
+
+End Class
+End Namespace

@@ -1,0 +1,273 @@
+Imports Reporting
+Namespace ZENDEZO
+Partial Public NotInheritable Class ScatterPlotFrm1
+    Inherits Form
+
+#Region " Variables "
+#End Region
+
+    ''' <summary>
+    ''' Nothing is written or redrawn until _isInitialized is set, so filling the boxes while the
+    ''' form is being set up does not change _scatterPlot.
+    ''' </summary>
+    Private Sub ComboBoxValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim FocusName As String
+        If (_isInitialized) Then
+
+            FocusName = CType(sender, ComboBox).Name
+
+            If (FocusName = GetComboBox37.Name) Then
+                ' SelectedIndex is zero-based and _groupIndexes is read one-based. For example,
+                ' the third item (SelectedIndex 2) edits TLab(_groupIndexes(3)).
+                _scatterPlot.Legend.TLab(_groupIndexes(VariableListBox.SelectedIndex + 1)).TxT.Text = GetComboBox37.Text
+            ElseIf (FocusName = GetComboBox342.Name) Then
+                _scatterPlot.Axis(0).Label.Text = GetComboBox342.Text
+            ElseIf (FocusName = GetComboBoxSlot05.Name) Then
+                _scatterPlot.Axis(1).Label.Text = GetComboBoxSlot05.Text
+            ElseIf (FocusName = GetComboBox38.Name) Then
+                _scatterPlot.Axis(2).Label.Text = GetComboBox38.Text
+            ElseIf (FocusName = GetComboBox13.Name) Then
+                _scatterPlot.Axis(3).Label.Text = GetComboBox13.Text
+            ElseIf (FocusName = ComboBox09.Name) Then
+                _scatterPlot.Labs.Title1(2).Text = ComboBox09.Text
+            ElseIf (FocusName = ComboBox08.Name) Then
+                _scatterPlot.Labs.Title2(2).Text = ComboBox08.Text
+            ElseIf (FocusName = ComboBox07.Name) Then
+                _scatterPlot.Labs.Title1(3).Text = ComboBox07.Text
+            ElseIf (FocusName = ComboBox06.Name) Then
+                _scatterPlot.Labs.Title2(3).Text = ComboBox06.Text
+            ElseIf (FocusName = GetComboBoxSlot32.Name) Then
+                _scatterPlot.Labs.Title1(0).Text = GetComboBoxSlot32.Text
+            ElseIf (FocusName = GetComboBoxSlot29.Name) Then
+                _scatterPlot.Labs.Title2(0).Text = GetComboBoxSlot29.Text
+            ElseIf (FocusName = GetComboBoxSlot24.Name) Then
+                _scatterPlot.Labs.Title1(1).Text = GetComboBoxSlot24.Text
+            ElseIf (FocusName = GetComboBoxSlot21.Name) Then
+                _scatterPlot.Labs.Title2(1).Text = GetComboBoxSlot21.Text
+            ElseIf (FocusName = ComboBox05.Name) Then
+                _scatterPlot.Legend.Label.Text = ComboBox05.Text
+            ElseIf (FocusName = YAxisComboBox.Name) Then
+                _scatterPlot.Legend.Label2.Text = YAxisComboBox.Text
+            ElseIf (FocusName = GetComboBox12.Name) Then
+                ' Axes 0 and 1 share one reference maximum. Axis 0 takes the typed text first and
+                ' axis 1 is copied from it, so the two never differ.
+                _scatterPlot.Axis(0).Ref.MaxHold = GetComboBox12.Text
+                _scatterPlot.Axis(1).Ref.MaxHold = _scatterPlot.Axis(0).Ref.MaxHold
+            ElseIf (FocusName = GetComboBox14.Name) Then
+                _scatterPlot.Axis(0).Ref.MinHold = GetComboBox14.Text
+                _scatterPlot.Axis(1).Ref.MinHold = _scatterPlot.Axis(0).Ref.MinHold
+            ElseIf (FocusName = GetComboBox08.Name) Then
+                ' Axes 3 and 2 share their reference limits the same way, with axis 3 as the
+                ' source.
+                _scatterPlot.Axis(3).Ref.MaxHold = GetComboBox08.Text
+                _scatterPlot.Axis(2).Ref.MaxHold = _scatterPlot.Axis(3).Ref.MaxHold
+            ElseIf (FocusName = GetComboBox102.Name) Then
+                _scatterPlot.Axis(3).Ref.MinHold = GetComboBox102.Text
+                _scatterPlot.Axis(2).Ref.MinHold = _scatterPlot.Axis(3).Ref.MinHold
+            ElseIf (FocusName = GetComboBox20.Name) Then
+                _scatterPlot.Axis(0).Ref.MaxLineStr = GetComboBox20.Text
+                _scatterPlot.Axis(1).Ref.MaxLineStr = _scatterPlot.Axis(0).Ref.MaxLineStr
+            ElseIf (FocusName = GetComboBox22.Name) Then
+                _scatterPlot.Axis(0).Ref.MinLineStr = GetComboBox22.Text
+                _scatterPlot.Axis(1).Ref.MinLineStr = _scatterPlot.Axis(0).Ref.MinLineStr
+            ElseIf (FocusName = GetComboBox16.Name) Then
+                _scatterPlot.Axis(3).Ref.MaxLineStr = GetComboBox16.Text
+                _scatterPlot.Axis(2).Ref.MaxLineStr = _scatterPlot.Axis(3).Ref.MaxLineStr
+            ElseIf (FocusName = GetComboBox18.Name) Then
+                _scatterPlot.Axis(3).Ref.MinLineStr = GetComboBox18.Text
+                _scatterPlot.Axis(2).Ref.MinLineStr = _scatterPlot.Axis(3).Ref.MinLineStr
+            ElseIf (FocusName = GetComboBox30.Name) Then
+                _scatterPlot.Axis(3).CrossesAxis = GetComboBox30.Text
+            ElseIf (FocusName = GetComboBox28.Name) Then
+                _scatterPlot.Axis(2).CrossesAxis = GetComboBox28.Text
+            ElseIf (FocusName = GetComboBox24.Name) Then
+                _scatterPlot.Axis(0).CrossesAxis = GetComboBox24.Text
+            ElseIf (FocusName = GetComboBox26.Name) Then
+                _scatterPlot.Axis(1).CrossesAxis = GetComboBox26.Text
+            ElseIf (FocusName = GetComboBoxNC4.Name) Then
+                ' The flag is set before CDbl runs, so it stays 1 even when the text is not a
+                ' number and CDbl throws InvalidCastException.
+                _exGroupChanged = 1
+                _scatterPlot.Ex.XMin = CDbl(GetComboBoxNC4.Text)
+            ElseIf (FocusName = GetComboBoxNC3.Name) Then
+                _exGroupChanged = 1
+                _scatterPlot.Ex.XMax = CDbl(GetComboBoxNC3.Text)
+            ElseIf (FocusName = GetComboBoxNC6.Name) Then
+                _exGroupChanged = 1
+                _scatterPlot.Ex.YMin = CDbl(GetComboBoxNC6.Text)
+            ElseIf (FocusName = GetComboBoxNC5.Name) Then
+                _exGroupChanged = 1
+                _scatterPlot.Ex.YMax = CDbl(GetComboBoxNC5.Text)
+            ElseIf (FocusName = GetComboBoxNC2.Name) Then
+                ' Each grid line box stores its text first. BuildExtraLines is then given all four
+                ' grid lines, so the extra lines always reflect every current grid line text.
+                _scatterPlot.GridLine1(0).Txt = GetComboBoxNC2.Text
+                PlotFormFactory.BuildExtraLines(_scatterPlot.NumExtraLines, _scatterPlot.ExtraLines, _scatterPlot.ExtraLineAddEnds, _scatterPlot.GridLine1(0), _scatterPlot.GridLine2(0), _scatterPlot.GridLine1(1), _scatterPlot.GridLine2(1))
+                RebuildVerticalLabels()
+            ElseIf (FocusName = GetComboBox32.Name) Then
+                _scatterPlot.GridLine2(0).Txt = GetComboBox32.Text
+                PlotFormFactory.BuildExtraLines(_scatterPlot.NumExtraLines, _scatterPlot.ExtraLines, _scatterPlot.ExtraLineAddEnds, _scatterPlot.GridLine1(0), _scatterPlot.GridLine2(0), _scatterPlot.GridLine1(1), _scatterPlot.GridLine2(1))
+                RebuildVerticalLabels()
+            ElseIf (FocusName = GetComboBoxNC1.Name) Then
+                _scatterPlot.GridLine1(1).Txt = GetComboBoxNC1.Text
+                PlotFormFactory.BuildExtraLines(_scatterPlot.NumExtraLines, _scatterPlot.ExtraLines, _scatterPlot.ExtraLineAddEnds, _scatterPlot.GridLine1(0), _scatterPlot.GridLine2(0), _scatterPlot.GridLine1(1), _scatterPlot.GridLine2(1))
+                RebuildVerticalLabels()
+            ElseIf (FocusName = GetComboBox34.Name) Then
+                _scatterPlot.GridLine2(1).Txt = GetComboBox34.Text
+                PlotFormFactory.BuildExtraLines(_scatterPlot.NumExtraLines, _scatterPlot.ExtraLines, _scatterPlot.ExtraLineAddEnds, _scatterPlot.GridLine1(0), _scatterPlot.GridLine2(0), _scatterPlot.GridLine1(1), _scatterPlot.GridLine2(1))
+                RebuildVerticalLabels()
+            End If
+            ' This runs for every box that reaches here, including one that matches none of the
+            ' names above.
+            StartBackgroundRedraw()
+
+
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' ItemCheck event for the legend, series, symbol and comment check lists
+    ''' </summary>
+    ''' <param name="sender">The object whose event is fired</param>
+    ''' <param name="e">The arguments to the item that is fired</param>
+    Private Sub LegendItemCheck(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs)
+        Dim ct As Integer     'Counter variable
+        Dim I As Integer
+        Dim J As Integer
+        Dim K As Integer
+
+        Dim FocusName As String
+
+        FocusName = CType(sender, CheckedListBox).Name
+        'Response to legend GroupNames 
+        If (FocusName = GroupVariableListBox.Name) Then
+            With _scatterPlot.Legend
+                If e.NewValue = CheckState.Unchecked Then
+                    ' GroupOrder maps the one-based list position to the GLab entry. Position 0
+                    ' uses GroupOrder(1).
+                    .GLab(.GroupOrder(e.Index + 1)).Show = 0
+                    ' The panel's enabled state follows the item most recently checked or
+                    ' unchecked, not whether any item is still shown.
+                    GetPanel51.Enabled = False
+                Else
+                    .GLab(.GroupOrder(e.Index + 1)).Show = 1
+                    GetPanel51.Enabled = True
+                End If
+                StartBackgroundRedraw()
+            End With
+
+
+            'Response to legend TypeNames
+        ElseIf (FocusName = VariableListBox.Name) Then
+            I = _groupIndexes(e.Index + 1)
+            ' Only indexes from 1 to NumTLab are used. Any other value leaves the legend unchanged
+            ' and starts no redraw.
+            If (I <= _scatterPlot.Legend.NumTLab And I > 0) Then
+                With _scatterPlot.Legend.TLab(I)
+                    If (e.NewValue = CheckState.Unchecked) Then
+                        .Show = 0
+                        GetPanel50.Enabled = False
+                        SubtitlePanel.Enabled = False
+                    Else
+                        .Show = 1
+                        ' TLab 2 always re-enables both panels. Other entries enable them only
+                        ' when CombineGroups is 0.
+                        If I <> 2 Then
+                            GetPanel50.Enabled = (_scatterPlot.CombineGroups = 0)
+                            SubtitlePanel.Enabled = (_scatterPlot.CombineGroups = 0)
+                        Else
+                            GetPanel50.Enabled = True
+                            SubtitlePanel.Enabled = True
+                        End If
+                    End If
+                    StartBackgroundRedraw()
+                End With
+            End If
+            'Response to legend Line names. 
+        ElseIf (FocusName = YVariableListBox.Name) Then
+            J = _vLabIndexes(e.Index + 1)
+            ' Indexes outside 1 to NumVLab are skipped without a redraw.
+            If (J <= _scatterPlot.Legend.NumVLab And J > 0) Then
+                With _scatterPlot.Legend.VLab(J)
+                    If e.NewValue = CheckState.Unchecked Then
+                        .Show = 0
+                        GetPanelNC20.Enabled = False
+                    Else
+                        .Show = 1
+                        GetPanelNC20.Enabled = True
+                    End If
+                    StartBackgroundRedraw()
+                End With
+            End If
+
+            'Response to legend Symbol names
+        ElseIf (FocusName = XVariableListBox.Name) Then
+            K = _sLabIndexes(e.Index + 1)
+            ' Indexes outside 1 to NumSLab are skipped without a redraw.
+            If K <= _scatterPlot.Legend.NumSLab And K > 0 Then
+                With _scatterPlot.Legend.SLab(K)
+                    If e.NewValue = CheckState.Unchecked Then
+                        .Show = 0
+                        GetPanelNC70.Enabled = False
+                    Else
+                        .Show = 1
+                        GetPanelNC70.Enabled = True
+                    End If
+                    StartBackgroundRedraw()
+                End With
+            End If
+            'Response to Plotted Lines
+        ElseIf (FocusName = SelectedSeriesListBox.Name) Then
+            ' List positions map one to one onto Line entries, offset by one because Line is read
+            ' one-based.
+            ct = e.Index + 1
+            With _scatterPlot.Line(ct)
+                If (e.NewValue = CheckState.Unchecked) Then
+                    .Active = 0
+                    GetPanelC.Enabled = False
+                Else
+                    .Active = 1
+                    GetPanelC.Enabled = True
+                End If
+            End With
+            ' The vertical legend list is rebuilt after the line's Active flag changes, so it sees
+            ' the new value.
+            PopulateVerticalLegendList(_scatterPlot.NumLines - 1)
+            StartBackgroundRedraw()
+            'Response to Symbols
+        ElseIf (FocusName = AvailableSeriesListBox.Name) Then
+            ct = e.Index + 1
+            With _scatterPlot.ExtraSymbols.Ref(ct)
+                If e.NewValue = CheckState.Unchecked Then
+                    .Active = 0
+                    GetPanelF.Enabled = False
+                Else
+                    .Active = 1
+                    GetPanelF.Enabled = True
+                End If
+                ' Legend groups are expanded after the symbol's Active flag is set, and before the
+                ' redraw starts.
+                ExpandLegendGroups()
+                StartBackgroundRedraw()
+            End With
+            'Response to Additional Comments
+        ElseIf (FocusName = ColorListBox.Name) Then
+            ' Comment entries are one-based, so list position 0 toggles Comments(1).
+            ct = e.Index + 1
+            With _scatterPlot.Labs.Comments(ct)
+                If e.NewValue = CheckState.Unchecked Then
+                    .Active = 0
+                    GetPanelE2.Enabled = False
+                Else
+                    .Active = 1
+                    GetPanelE2.Enabled = True
+                End If
+            End With
+
+
+            StartBackgroundRedraw()
+        End If
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,61 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class SurfacePlot3DFrm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents sLabCustomFontCheckBox As RenlevoControls.CheckBoxNC
+    Friend WithEvents headingUnderline62 As RenlevoControls.HeadingUnderline
+    Friend WithEvents panel14 As RenlevoControls.PanelNC
+    Friend WithEvents headingUnderline61 As RenlevoControls.HeadingUnderline
+    Friend WithEvents textBoxValueLineLabel As RenlevoControls.TextBoxNC
+    Friend WithEvents textBoxRefSymbolLabel As RenlevoControls.TextBoxNC
+    Friend WithEvents legendSymbolDisplayCheckBox As RenlevoControls.CheckBoxNC
+    Friend WithEvents panelNC134 As RenlevoControls.PanelNC
+    Friend WithEvents headingUnderline65 As RenlevoControls.HeadingUnderline
+    Friend WithEvents legendUseSizeGroupComboBox As RenlevoControls.ComboBoxNC
+    Friend WithEvents labelNC41 As RenlevoControls.LabelNC
+    Friend WithEvents legendDispSymGroupComboBox As RenlevoControls.ComboBoxNC
+    Friend WithEvents labelNC65 As RenlevoControls.LabelNC
+    Friend WithEvents legendNewColValueCheckBox As RenlevoControls.CheckBoxNC
+    Friend WithEvents legendNewColRefSymCheckBox As RenlevoControls.CheckBoxNC
+    Friend WithEvents panelNC135 As RenlevoControls.PanelNC
+    Friend WithEvents panelNC140 As RenlevoControls.PanelNC
+    Friend WithEvents sLabelSymbolSizeISpinBox As RenlevoControls.SpinBoxNC
+    Friend WithEvents label222 As RenlevoControls.LabelNC
+    Friend WithEvents sLabelCustomSizeCheckBox As RenlevoControls.CheckBoxNC
+    Friend WithEvents legendDispSymRefSymComboBox As RenlevoControls.ComboBoxNC
+    Friend WithEvents labelNC66 As RenlevoControls.LabelNC
+    Friend WithEvents legendUseSizeRefSymComboBox As RenlevoControls.ComboBoxNC
+    Friend WithEvents labelNC67 As RenlevoControls.LabelNC
+    Friend WithEvents label215 As RenlevoControls.LabelNC
+    Friend WithEvents label221 As RenlevoControls.LabelNC
+    Friend WithEvents sLabelSymbolSizeSpinBox As RenlevoControls.SpinBoxNC
+    Friend WithEvents numLegendColumnsComboBox As RenlevoControls.ComboBoxNC
+    Friend WithEvents label230 As RenlevoControls.LabelNC
+    Friend WithEvents labelNC58 As RenlevoControls.LabelNC
+    Friend WithEvents legendEntryOrderComboBox As RenlevoControls.ComboBoxNC
+    Friend WithEvents panelNC139 As RenlevoControls.PanelNC
+    Friend WithEvents legendShowTitle2CheckBox As RenlevoControls.CheckBoxNC
+    Friend WithEvents panelNC101 As RenlevoControls.PanelNC
+    Friend WithEvents legend2ShiftButton As RenlevoControls.ButtonNC
+    Friend WithEvents legend2ComboBox As RenlevoControls.ComboBoxNC
+    Friend WithEvents legend2FontButton As RenlevoControls.ButtonNC
+    Friend WithEvents legendShowTitleCheckBox As RenlevoControls.CheckBoxNC
+    Friend WithEvents panelNC143 As RenlevoControls.PanelNC
+    Friend WithEvents vLabVSpaceSpinBox As RenlevoControls.SpinBoxNC
+    Friend WithEvents legendVSpaceValueCheckBox As RenlevoControls.CheckBoxNC
+    Friend WithEvents panelNC144 As RenlevoControls.PanelNC
+    Friend WithEvents rLabVSpaceSpinBox As RenlevoControls.SpinBoxNC
+    Friend WithEvents legendVSpaceRefSymCheckBox As RenlevoControls.CheckBoxNC
+    Friend WithEvents legendExtraSymbolsListBox As CheckedListBox
+    Friend WithEvents legendExtraLinesListBox As CheckedListBox
+    Friend WithEvents extraLinesListBox As CheckedListBox
+    Friend WithEvents extraSymbolsListBox As CheckedListBox
+    Friend WithEvents commentListBox As CheckedListBox
+    Friend WithEvents panelNC118 As RenlevoControls.PanelNC
+    Friend WithEvents legendTitleLayoutValueButton As RenlevoControls.ButtonNC
+    Friend WithEvents legendTitleFontValueButton As RenlevoControls.ButtonNC
+    Friend WithEvents legendTitleValueTextBox As RenlevoControls.TextBoxNC
+    Friend WithEvents legendTitleValueCheckBox As RenlevoControls.CheckBoxNC
+    Friend WithEvents panelNC130 As RenlevoControls.PanelNC
+End Class
+End Namespace

@@ -1,0 +1,60 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class SurfacePlot3DFrm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents legendTitleLayoutRefSymButton As RenlevoControls.ButtonNC
+    Friend WithEvents legendTitleFontRefSymButton As RenlevoControls.ButtonNC
+    Friend WithEvents legendTitleRefSymTextBox As RenlevoControls.TextBoxNC
+    Friend WithEvents legendTitleRefSymCheckBox As RenlevoControls.CheckBoxNC
+    Friend WithEvents panelNC159 As RenlevoControls.PanelNC
+    Friend WithEvents headingUnderline8 As RenlevoControls.HeadingUnderline
+    Friend WithEvents labelNC4 As RenlevoControls.LabelNC
+    Friend WithEvents labelNC5 As RenlevoControls.LabelNC
+    Friend WithEvents labelNC7 As RenlevoControls.LabelNC
+    Friend WithEvents labelNC8 As RenlevoControls.LabelNC
+    Friend WithEvents labelNC12 As RenlevoControls.LabelNC
+    Friend WithEvents labelNC26 As RenlevoControls.LabelNC
+    Friend WithEvents labelNC42 As RenlevoControls.LabelNC
+    Friend WithEvents labelNC45 As RenlevoControls.LabelNC
+    Friend WithEvents labelNC56 As RenlevoControls.LabelNC
+    Friend WithEvents tabControlNC2 As RenlevoControls.TabControlNC
+    Friend WithEvents tabPage1Plain As System.Windows.Forms.TabPage
+    Friend WithEvents panelNC45 As RenlevoControls.PanelNC
+    Friend WithEvents headingUnderline21 As RenlevoControls.HeadingUnderline
+    Friend WithEvents extraTabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents extraTabPage7 As System.Windows.Forms.TabPage
+    Friend WithEvents label104 As RenlevoControls.LabelNC
+    Friend WithEvents numberMajorTicksXButton As RenlevoControls.ButtonNC
+    Friend WithEvents numberMajorTicksYButton As RenlevoControls.ButtonNC
+    Friend WithEvents extendYAxisButton As RenlevoControls.ButtonNC
+    Friend WithEvents extendXAxisButton As RenlevoControls.ButtonNC
+    Friend WithEvents panelNC4 As RenlevoControls.PanelNC
+    Friend WithEvents headingUnderline2 As RenlevoControls.HeadingUnderline
+    Friend WithEvents labelNC13 As RenlevoControls.LabelNC
+    Friend WithEvents labelNC15 As RenlevoControls.LabelNC
+    Friend WithEvents labelNC1 As RenlevoControls.LabelNC
+    Friend WithEvents panelNC16 As RenlevoControls.PanelNC
+    Friend WithEvents headingUnderline13 As RenlevoControls.HeadingUnderline
+    Friend WithEvents numberMinorTicksXButton As RenlevoControls.ButtonNC
+    Friend WithEvents scaleXComboBox As RenlevoControls.ComboBoxNC
+    Friend WithEvents panelNC41 As RenlevoControls.PanelNC
+    Friend WithEvents label50 As RenlevoControls.LabelNC
+    Friend WithEvents logBaseXComboBox As RenlevoControls.ComboBoxNC
+    Friend WithEvents logFormatXComboBox As RenlevoControls.ComboBoxNC
+    Friend WithEvents label153 As RenlevoControls.LabelNC
+    Friend WithEvents labelNC18 As RenlevoControls.LabelNC
+    Friend WithEvents panelNC18 As RenlevoControls.PanelNC
+    Friend WithEvents headingUnderline4 As RenlevoControls.HeadingUnderline
+    Friend WithEvents panelNC20 As RenlevoControls.PanelNC
+    Friend WithEvents headingUnderline18 As RenlevoControls.HeadingUnderline
+    Friend WithEvents labelNC17 As RenlevoControls.LabelNC
+    Friend WithEvents scaleYComboBox As RenlevoControls.ComboBoxNC
+    Friend WithEvents panelNC29 As RenlevoControls.PanelNC
+    Friend WithEvents label47 As RenlevoControls.LabelNC
+    Friend WithEvents logBaseYComboBox As RenlevoControls.ComboBoxNC
+    Friend WithEvents logFormatYComboBox As RenlevoControls.ComboBoxNC
+    Friend WithEvents label51 As RenlevoControls.LabelNC
+    Friend WithEvents labelNC19 As RenlevoControls.LabelNC
+    Friend WithEvents labelNC21 As RenlevoControls.LabelNC
+End Class
+End Namespace

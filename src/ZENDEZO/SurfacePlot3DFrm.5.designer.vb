@@ -1,0 +1,61 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class SurfacePlot3DFrm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents exZMinComboBox As RenlevoControls.ComboBoxNC
+    Friend WithEvents labelNC72 As RenlevoControls.LabelNC
+    Friend WithEvents exZMaxComboBox As RenlevoControls.ComboBoxNC
+    Friend WithEvents labelNC73 As RenlevoControls.LabelNC
+    Friend WithEvents panelNC6 As RenlevoControls.PanelNC
+    Friend WithEvents zFrontMinorTickButton As RenlevoControls.ButtonNC
+    Friend WithEvents numberMinorTicksZButton As RenlevoControls.ButtonNC
+    Friend WithEvents headingUnderline3 As RenlevoControls.HeadingUnderline
+    Friend WithEvents zFrontMinorTicksCheckBox As RenlevoControls.CheckBoxNC
+    Friend WithEvents panelNC12 As RenlevoControls.PanelNC
+    Friend WithEvents zFrontMajorTickButton As RenlevoControls.ButtonNC
+    Friend WithEvents numberMajorTicksZButton As RenlevoControls.ButtonNC
+    Friend WithEvents panelNC14 As RenlevoControls.PanelNC
+    Friend WithEvents zFrontRefLabFormatButton As RenlevoControls.ButtonNC
+    Friend WithEvents zFrontRefLabShiftButton As RenlevoControls.ButtonNC
+    Friend WithEvents zFrontRefLabFontButton As RenlevoControls.ButtonNC
+    Friend WithEvents zFrontTickLabelsCheckBox As RenlevoControls.CheckBoxNC
+    Friend WithEvents headingUnderline7 As RenlevoControls.HeadingUnderline
+    Friend WithEvents zFrontMajorTicksCheckBox As RenlevoControls.CheckBoxNC
+    Friend WithEvents panelNC26 As RenlevoControls.PanelNC
+    Friend WithEvents headingUnderline29 As RenlevoControls.HeadingUnderline
+    Friend WithEvents zFrontLineCheckBox As RenlevoControls.CheckBoxNC
+    Friend WithEvents panelNC32 As RenlevoControls.PanelNC
+    Friend WithEvents labelNC9 As RenlevoControls.LabelNC
+    Friend WithEvents zFrontAxisLineSplitButton As RenlevoControls.SplitButton
+    Friend WithEvents zFrontCrossesXComboBox As RenlevoControls.ComboBoxNC
+    Friend WithEvents panelNC37 As RenlevoControls.PanelNC
+    Friend WithEvents headingUnderline45 As RenlevoControls.HeadingUnderline
+    Friend WithEvents panelNC39 As RenlevoControls.PanelNC
+    Friend WithEvents zFrontLabelShiftButton As RenlevoControls.ButtonNC
+    Friend WithEvents zFrontLabelComboBox As RenlevoControls.ComboBoxNC
+    Friend WithEvents zFrontAxisLabelFontButton As RenlevoControls.ButtonNC
+    Friend WithEvents zFrontLabelCheckBox As RenlevoControls.CheckBoxNC
+    Friend WithEvents panelNC42 As RenlevoControls.PanelNC
+    Friend WithEvents scaleZComboBox As RenlevoControls.ComboBoxNC
+    Friend WithEvents panelNC44 As RenlevoControls.PanelNC
+    Friend WithEvents labelNC11 As RenlevoControls.LabelNC
+    Friend WithEvents logBaseZComboBox As RenlevoControls.ComboBoxNC
+    Friend WithEvents logFormatZComboBox As RenlevoControls.ComboBoxNC
+    Friend WithEvents labelNC16 As RenlevoControls.LabelNC
+    Friend WithEvents labelNC20 As RenlevoControls.LabelNC
+    Friend WithEvents headingUnderline48 As RenlevoControls.HeadingUnderline
+    Friend WithEvents panelNC49 As RenlevoControls.PanelNC
+    Friend WithEvents zAxisMaxComboBox As RenlevoControls.ComboBoxNC
+    Friend WithEvents zAxisMinComboBox As RenlevoControls.ComboBoxNC
+    Friend WithEvents labelNC34 As RenlevoControls.LabelNC
+    Friend WithEvents extendZAxisButton As RenlevoControls.ButtonNC
+    Friend WithEvents headingUnderline49 As RenlevoControls.HeadingUnderline
+    Friend WithEvents labelNC77 As RenlevoControls.LabelNC
+    Friend WithEvents labelNC78 As RenlevoControls.LabelNC
+    Friend WithEvents panelNC25 As RenlevoControls.PanelNC
+    Friend WithEvents gridMinorZSplitButton As RenlevoControls.SplitButton
+    Friend WithEvents gridMajorZSplitButton As RenlevoControls.SplitButton
+    Friend WithEvents headingUnderline53 As RenlevoControls.HeadingUnderline
+    Friend WithEvents minorGridZCheckBox As RenlevoControls.CheckBoxNC
+End Class
+End Namespace

@@ -1,0 +1,61 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class SurfacePlot3DFrm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents panelNC50 As RenlevoControls.PanelNC
+    Friend WithEvents labelNC81 As RenlevoControls.LabelNC
+    Friend WithEvents wallTransparencyBackSpinBox As RenlevoControls.SpinBoxNC
+    Friend WithEvents labelNC83 As RenlevoControls.LabelNC
+    Friend WithEvents wallFillBackSplitButton As RenlevoControls.SplitButton
+    Friend WithEvents labelNC10 As RenlevoControls.LabelNC
+    Friend WithEvents wallBorderBackSplitButton As RenlevoControls.SplitButton
+    Friend WithEvents labelNC82 As RenlevoControls.LabelNC
+    Friend WithEvents wallFrontCheckBox As RenlevoControls.CheckBoxNC
+    Friend WithEvents wallBackCheckBox As RenlevoControls.CheckBoxNC
+    Friend WithEvents headingUnderline55 As RenlevoControls.HeadingUnderline
+    Friend WithEvents wallWidthBackSpinBox As RenlevoControls.SpinBoxNC
+    Friend WithEvents wallWidthCeilingSpinBox As RenlevoControls.SpinBoxNC
+    Friend WithEvents wallWidthFloorSpinBox As RenlevoControls.SpinBoxNC
+    Friend WithEvents wallWidthRightSpinBox As RenlevoControls.SpinBoxNC
+    Friend WithEvents wallWidthLeftSpinBox As RenlevoControls.SpinBoxNC
+    Friend WithEvents wallWidthFrontSpinBox As RenlevoControls.SpinBoxNC
+    Friend WithEvents panelNC57 As RenlevoControls.PanelNC
+    Friend WithEvents customLightColorSplitButton As RenlevoControls.SplitButton
+    Friend WithEvents headingUnderline68 As RenlevoControls.HeadingUnderline
+    Friend WithEvents labelNC79 As RenlevoControls.LabelNC
+    Friend WithEvents lightingSchemeComboBox As RenlevoControls.ComboBoxNC
+    Friend WithEvents useCustomLightColorCheckBox As RenlevoControls.CheckBoxNC
+    Friend WithEvents fillStripsZCheckBox As RenlevoControls.CheckBoxNC
+    Friend WithEvents fillStripsXSplitButton As RenlevoControls.SplitButton
+    Friend WithEvents fillStripsXCheckBox As RenlevoControls.CheckBoxNC
+    Friend WithEvents fillStripsYCheckBox As RenlevoControls.CheckBoxNC
+    Friend WithEvents panelNC58 As RenlevoControls.PanelNC
+    Friend WithEvents labelNC103 As RenlevoControls.LabelNC
+    Friend WithEvents fillStripsTransparencyXSpinBox As RenlevoControls.SpinBoxNC
+    Friend WithEvents panelNC60 As RenlevoControls.PanelNC
+    Friend WithEvents fillStripsZSplitButton As RenlevoControls.SplitButton
+    Friend WithEvents labelNC105 As RenlevoControls.LabelNC
+    Friend WithEvents fillStripsTransparencyZSpinBox As RenlevoControls.SpinBoxNC
+    Friend WithEvents panelNC59 As RenlevoControls.PanelNC
+    Friend WithEvents fillStripsYSplitButton As RenlevoControls.SplitButton
+    Friend WithEvents labelNC104 As RenlevoControls.LabelNC
+    Friend WithEvents fillStripsTransparencyYSpinBox As RenlevoControls.SpinBoxNC
+    Friend WithEvents labelNC106 As RenlevoControls.LabelNC
+    Friend WithEvents zFrontCrossesYComboBox As RenlevoControls.ComboBoxNC
+    Friend WithEvents labelNC108 As RenlevoControls.LabelNC
+    Friend WithEvents xBackCrossesZComboBox As RenlevoControls.ComboBoxNC
+    Friend WithEvents xFrontCrossesZComboBox As RenlevoControls.ComboBoxNC
+    Friend WithEvents labelNC107 As RenlevoControls.LabelNC
+    Friend WithEvents yFrontCrossesZComboBox As RenlevoControls.ComboBoxNC
+    Friend WithEvents labelNC113 As RenlevoControls.LabelNC
+    Friend WithEvents yBackCrossesZComboBox As RenlevoControls.ComboBoxNC
+    Friend WithEvents labelNC114 As RenlevoControls.LabelNC
+    Friend WithEvents panelNC62 As RenlevoControls.PanelNC
+    Friend WithEvents labelNC112 As RenlevoControls.LabelNC
+    Friend WithEvents labelNC111 As RenlevoControls.LabelNC
+    Friend WithEvents labelNC110 As RenlevoControls.LabelNC
+    Friend WithEvents labelNC109 As RenlevoControls.LabelNC
+    Friend WithEvents headingUnderline69 As RenlevoControls.HeadingUnderline
+    Friend WithEvents perspective3DElevationSpinBox As RenlevoControls.SpinBoxNC
+End Class
+End Namespace

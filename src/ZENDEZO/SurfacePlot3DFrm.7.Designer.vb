@@ -1,0 +1,60 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class SurfacePlot3DFrm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents viewerRotation3DSpinBox As RenlevoControls.SpinBoxNC
+    Friend WithEvents perspectiveAngle3DSpinBox As RenlevoControls.SpinBoxNC
+    Friend WithEvents rotation3DSpinBox As RenlevoControls.SpinBoxNC
+    Friend WithEvents autofitCheckBox As RenlevoControls.CheckBoxNC
+    Friend WithEvents labelNC120 As RenlevoControls.LabelNC
+    Friend WithEvents zoom3DSpinBox As RenlevoControls.SpinBoxNC
+    Friend WithEvents labelNC115 As RenlevoControls.LabelNC
+    Friend WithEvents reset3DOrientationButton As RenlevoControls.ButtonNC
+    Friend WithEvents tabButton11 As RenlevoControls.ButtonOrange
+    Friend WithEvents tabPage11 As System.Windows.Forms.TabPage
+    Friend WithEvents tabPanel11 As RenlevoControls.PanelLabelTop
+    Friend WithEvents panelNC64 As RenlevoControls.PanelNC
+    Friend WithEvents removeWallsCenterAxesButton As RenlevoControls.ButtonNC
+    Friend WithEvents headingUnderline70 As RenlevoControls.HeadingUnderline
+    Friend WithEvents addWallsAxesToSidesButton As RenlevoControls.ButtonNC
+    Friend WithEvents panelNC65 As RenlevoControls.PanelNC
+    Friend WithEvents headingUnderline71 As RenlevoControls.HeadingUnderline
+    Friend WithEvents dimWidthSpinBox As RenlevoControls.SpinBoxNC
+    Friend WithEvents dimDepthSpinBox As RenlevoControls.SpinBoxNC
+    Friend WithEvents dimHeightSpinBox As RenlevoControls.SpinBoxNC
+    Friend WithEvents labelNC116 As RenlevoControls.LabelNC
+    Friend WithEvents labelNC117 As RenlevoControls.LabelNC
+    Friend WithEvents labelNC118 As RenlevoControls.LabelNC
+    Friend WithEvents labelNC122 As RenlevoControls.LabelNC
+    Friend WithEvents labelNC121 As RenlevoControls.LabelNC
+    Friend WithEvents labelNC119 As RenlevoControls.LabelNC
+    Friend WithEvents panelNC63 As RenlevoControls.PanelNC
+    Friend WithEvents headingUnderline72 As RenlevoControls.HeadingUnderline
+    Friend WithEvents radio2D As RenlevoControls.RadioButtonNC
+    Friend WithEvents radio3D As RenlevoControls.RadioButtonNC
+    Friend WithEvents labelNC123 As RenlevoControls.LabelNC
+    Friend WithEvents labelNC124 As RenlevoControls.LabelNC
+    Friend WithEvents loadInteractiveWindowButton As RenlevoControls.ButtonNC
+    Friend WithEvents panelNC21 As RenlevoControls.PanelNC
+    Friend WithEvents labelNC32 As RenlevoControls.LabelNC
+    Friend WithEvents smoothFactorComboBox As RenlevoControls.ComboBoxNC
+    Friend WithEvents headingUnderline24 As RenlevoControls.HeadingUnderline
+    Friend WithEvents obsPerGridPtComboBox As RenlevoControls.ComboBoxNC
+    Friend WithEvents labelNC76 As RenlevoControls.LabelNC
+    Friend WithEvents panel15 As RenlevoControls.PanelNC
+    Friend WithEvents panelNC30 As RenlevoControls.PanelNC
+    Friend WithEvents radioGradientZonesAxis As RenlevoControls.RadioButtonNC
+    Friend WithEvents labelNC74 As RenlevoControls.LabelNC
+    Friend WithEvents radioGradientZonesNumber As RenlevoControls.RadioButtonNC
+    Friend WithEvents radioGradientZonesStops As RenlevoControls.RadioButtonNC
+    Friend WithEvents gradientFillSplitButton As RenlevoControls.SplitButton
+    Friend WithEvents gradientTransparencySpinBox As RenlevoControls.SpinBoxNC
+    Friend WithEvents gradientResolutionSpinBox As RenlevoControls.SpinBoxNC
+    Friend WithEvents labelNC68 As RenlevoControls.LabelNC
+    Friend WithEvents labelNC69 As RenlevoControls.LabelNC
+    Friend WithEvents showSurfaceGradientCheckBox As RenlevoControls.CheckBoxNC
+    Friend WithEvents headingUnderline1 As RenlevoControls.HeadingUnderline
+    Friend WithEvents smoothGradientCheckBox As RenlevoControls.CheckBoxNC
+    Friend WithEvents smoothShadingCheckBox As RenlevoControls.CheckBoxNC
+End Class
+End Namespace

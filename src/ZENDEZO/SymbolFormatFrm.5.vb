@@ -1,0 +1,322 @@
+Option Strict Off
+Option Explicit On
+
+Imports Reporting
+
+Namespace ZENDEZO
+Partial Public NotInheritable Class SymbolFormatFrm
+	Inherits System.Windows.Forms.Form
+	
+    Private Sub OnCustomButtonClicked(ByVal sender As Object, ByVal e As EventArgs)
+
+        Dim SB As RenlevoControls.SplitButton
+        Dim SearchTest, tStr As String
+
+        SB = CType(sender, RenlevoControls.SplitButton)
+
+        tStr = ""
+        SearchTest = ""
+        ' The group number comes from the trailing digits of the button's name, not from the
+        ' button's position in _splitButtons. It is written straight into SymbolGroups.Grp, so it
+        ' becomes the current group.
+        SeriesModule.SplitTrailingInteger(SB.Name, tStr, SymbolGroups.Grp)
+
+        ' Group 0 and the last group each use their own string. Every other group gets a string
+        ' with its number inserted. Both branches build this text the same way and differ only in
+        ' which form they open.
+        If UseAltImages Then
+            If SymbolGroups.Grp = 0 Then
+                SearchTest = _sourceFileName & StringTable.ReadString(179960)
+            ElseIf SymbolGroups.Grp = GlobalSettings.DefaultEndIndex Then
+                SearchTest = _sourceFileName & StringTable.ReadString(179973)
+            Else
+                SearchTest = _sourceFileName & StringTable.ReadString(179990) & CStr(SymbolGroups.Grp) & StringTable.ReadString(37224)
+            End If
+            AxisHelper.ShowSymbol3DFormForButton(SearchTest, SB, SymbolGroups, _formFileName, _fillGroups, False, _selectedSymbolIndex)
+        Else
+            If SymbolGroups.Grp = 0 Then
+                SearchTest = _sourceFileName & StringTable.ReadString(179960)
+            ElseIf SymbolGroups.Grp = GlobalSettings.DefaultEndIndex Then
+                SearchTest = _sourceFileName & StringTable.ReadString(179973)
+            Else
+                SearchTest = _sourceFileName & StringTable.ReadString(179990) & CStr(SymbolGroups.Grp) & StringTable.ReadString(37224)
+            End If
+            AxisHelper.ShowSymbolFormForButton(SearchTest, SB, SymbolGroups, _formFileName, _fillGroups, False, _selectedSymbolIndex)
+        End If
+
+        RefreshState()
+
+    End Sub
+	
+	Private Sub OnGetWindowReady(ByVal sender As Object, ByVal e As System.EventArgs)
+		
+		Dim SB As RenlevoControls.SplitButton
+		
+		If UseAltImages Then
+			SB = CType(sender, RenlevoControls.SplitButton)
+			PlotRenderer3.LoadBasicButtons(SB)
+		Else
+			SB = CType(sender, RenlevoControls.SplitButton)
+			PlotRenderer3.LoadExtendedButtons(SB)
+		End If
+		
+	End Sub
+
+	Private Sub OnCloseClicked(ByVal sender As Object, ByVal e As System.EventArgs)
+		' _isLoaded is cleared before Close, so code checking the flag sees the form as gone even
+		' while closing is in progress.
+		_isLoaded = False
+		Me.Close()
+	End Sub
+	
+	Private Sub RefreshState()
+		
+		' _fillGroupIndex returns to 0 after every rebuild. Any caller that relies on a fill group
+		' index must set it again after this call.
+		PlotFormFactory.CreatePlotForm(_isLoading, _formType, SymbolGroups)
+		_fillGroupIndex = 0
+		
+	End Sub
+	
+	Public Sub GhostReset()
+		' Restores only the current group (Grp) from _currentSymbol. The other groups keep their
+		' edits.
+		SymbolGroups.Group(SymbolGroups.Grp) = CType(_currentSymbol.Clone(), LegendStructures.SymbolStructure)
+		RefreshState()
+	End Sub
+	
+	Private Sub UpdateButtonImages()
+		
+		Dim i As Integer
+        
+		For i = 0 To GlobalSettings.DefaultEndIndex
+            If UseAltImages Then
+                PlotFormFactory.DrawClonedSymbol(3, AxisHelper.GetHighlightedSymbol(i, SymbolGroups), _splitButtons(i).Image)
+            Else
+                PlotFormFactory.DrawSymbolImage(3, AxisHelper.GetHighlightedSymbol(i, SymbolGroups), _splitButtons(i).Image)
+            End If
+            ' DoEvents runs at i = 0, 12, 24 and so on. This keeps the window responsive while
+            ' about a hundred images are drawn.
+            If i Mod 12 = 0 Then
+                System.Windows.Forms.Application.DoEvents()
+            End If
+        Next i
+        RefreshState()
+		
+    End Sub
+	
+    Private Sub ApplySplitterLayout(ByVal sender As Object, e As EventArgs) Handles Me.Resize
+        Dim splitter As SplitContainer = GetMainSplitter()
+        ' Resizing reapplies the last stored splitter distance (_symbolIndex), so the split
+        ' position survives a resize.
+        ChartHelpers.SetSplitPanelCollapse(_symbolIndex, splitter)
+        SetMainSplitter(splitter)
+    End Sub
+
+    Private Sub OnSplitterMoved(ByVal sender As Object, ByVal e As SplitterEventArgs)
+	
+        If _isLoading Then
+            ' The distance is capped at _lineIndex. For example, with _lineIndex = 200, a drag to
+            ' 250 snaps back to 200. The capped value is the one stored for resize.
+            If GetMainSplitter().SplitterDistance > _lineIndex Then
+                GetMainSplitter().SplitterDistance = _lineIndex
+            End If
+            _symbolIndex = GetMainSplitter().SplitterDistance
+            Dim splitter As SplitContainer = GetMainSplitter()
+            ChartHelpers.SetSplitPanelCollapse(_symbolIndex, splitter)
+            SetMainSplitter(splitter)
+
+        End If
+
+    End Sub
+
+    Private Sub InitializeSplitButtons()
+
+        ' The order of these assignments sets which button stands for which group index.
+        ' Reordering them changes which symbol each button shows.
+        ReDim _splitButtons(GlobalSettings.DefaultEndIndex)
+        _splitButtons(0) = GetSplitButton1()
+        _splitButtons(1) = GetSplitButton2()
+        _splitButtons(2) = GetSplitButton132()
+        _splitButtons(3) = GetSplitButton262()
+        _splitButtons(4) = GetSplitButton24()
+        _splitButtons(5) = GetSplitButton123()
+        _splitButtons(6) = GetSplitButton42()
+        _splitButtons(7) = GetSplitButton92()
+        _splitButtons(8) = GetSplitButton16()
+        _splitButtons(9) = GetActionButton02()
+        _splitButtons(10) = GetSplitButton15()
+        _splitButtons(11) = GetSplitButton72()
+        _splitButtons(12) = GetSplitButton5()
+        _splitButtons(13) = GetSplitButton143()
+        _splitButtons(14) = GetSplitButton282()
+        _splitButtons(15) = GetSplitButton203()
+        _splitButtons(16) = GetSplitButton113()
+        _splitButtons(17) = GetSplitButton33()
+        _splitButtons(18) = GetSplitButton10()
+        _splitButtons(19) = GetSplitButton173()
+        _splitButtons(20) = GetSplitButton222()
+        _splitButtons(21) = GetActionButton14()
+        _splitButtons(22) = GetActionButton22()
+        _splitButtons(23) = GetActionButton18()
+        _splitButtons(24) = GetActionButton12()
+        _splitButtons(25) = GetActionButton08()
+        _splitButtons(26) = GetActionButton10()
+        _splitButtons(27) = GetActionButton16()
+        _splitButtons(28) = GetActionButton20()
+        _splitButtons(29) = GetSplitButton103()
+        _splitButtons(30) = GetSplitButton163()
+        _splitButtons(31) = GetSplitButton14()
+        _splitButtons(32) = GetSplitButton93()
+        _splitButtons(33) = GetSplitButton62()
+        _splitButtons(34) = GetSplitButton7()
+        _splitButtons(35) = GetSplitButton122()
+        _splitButtons(36) = GetSplitButton152()
+        _splitButtons(37) = GetSplitButton183()
+        _splitButtons(38) = GetSplitButton4()
+        _splitButtons(39) = GetSplitButton28()
+        _splitButtons(40) = GetSplitButton242()
+        _splitButtons(41) = GetSplitButton202()
+        _splitButtons(42) = GetSplitButton22()
+        _splitButtons(43) = GetSplitButton26()
+        _splitButtons(44) = GetSplitButton210()
+        _splitButtons(45) = GetSplitButton12()
+        _splitButtons(46) = GetSplitButton20()
+        _splitButtons(47) = GetSplitButton162()
+        _splitButtons(48) = GetSplitButton102()
+        _splitButtons(49) = GetSplitButton6()
+        _splitButtons(50) = GetSplitButton83()
+        _splitButtons(51) = GetSplitButton142()
+        _splitButtons(52) = GetSplitButton182()
+        _splitButtons(53) = GetSplitButton13()
+        _splitButtons(54) = GetSplitButton52()
+        _splitButtons(55) = GetSplitButton9()
+        _splitButtons(56) = GetSplitButton153()
+        _splitButtons(57) = GetSplitButton192()
+        _splitButtons(58) = GetSplitButton172()
+        _splitButtons(59) = GetSplitButton112()
+        _splitButtons(60) = GetSplitButton73()
+        _splitButtons(61) = GetSplitButton25()
+        _splitButtons(62) = GetSplitButton17()
+        _splitButtons(63) = GetSplitButton21()
+        _splitButtons(64) = GetSplitButton272()
+        _splitButtons(65) = GetSplitButton32()
+        _splitButtons(66) = GetSplitButton110()
+        _splitButtons(67) = GetSplitButton23()
+        _splitButtons(68) = GetSplitButton19()
+        _splitButtons(69) = GetSplitButton11()
+        _splitButtons(70) = GetSplitButton53()
+        _splitButtons(71) = GetSplitButton82()
+        _splitButtons(72) = GetSplitButton133()
+        _splitButtons(73) = GetSplitButton43()
+        _splitButtons(74) = GetSplitButton3()
+        _splitButtons(75) = GetSplitButton211()
+        _splitButtons(76) = GetSplitButton18()
+        _splitButtons(77) = GetActionButton15()
+        _splitButtons(78) = GetActionButton07()
+        _splitButtons(79) = GetActionButton11()
+        _splitButtons(80) = GetActionButton17()
+        _splitButtons(81) = GetActionButton21()
+        _splitButtons(82) = GetActionButton19()
+        _splitButtons(83) = GetActionButton13()
+        _splitButtons(84) = GetActionButton09()
+        _splitButtons(85) = GetActionButton06()
+        _splitButtons(86) = GetActionButton05()
+        _splitButtons(87) = GetActionButton04()
+        _splitButtons(88) = GetActionButton03()
+        _splitButtons(89) = GetSplitButton252()
+        _splitButtons(90) = GetSplitButton184()
+        _splitButtons(91) = GetSplitButton212()
+        _splitButtons(92) = GetSplitButton27()
+        _splitButtons(93) = GetActionButton01()
+        _splitButtons(94) = GetSplitButton29()
+        _splitButtons(95) = GetSplitButton232()
+        _splitButtons(96) = GetSplitButton193()
+        _splitButtons(97) = GetLabel82()
+        _splitButtons(98) = GetLabel73()
+        _splitButtons(99) = GetSplitButton8()
+        _splitButtons(100) = GetSplitButton63()
+        _splitButtons(101) = GetSplitButton()
+		
+	End Sub
+	
+	Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)
+		' A Static local keeps its value between loads. The handlers are attached only on the
+		' first load, because attaching them again would make one click fire several times.
+		Static _isDirty As Boolean
+		Dim i As Integer
+        GetTimer().Enabled = False
+        If Not _isDirty Then
+            For i = 0 To GlobalSettings.DefaultEndIndex
+                AddHandler _splitButtons(i).ButtonClicked, AddressOf SymbolButtonClick
+                AddHandler _splitButtons(i).CustomButtonClicked, AddressOf OnCustomButtonClicked
+                AddHandler _splitButtons(i).GetWindowReady, AddressOf OnGetWindowReady
+            Next i
+        End If
+        _isDirty = True
+
+        ' The button images are redrawn on every load, even when no handlers are attached.
+        UpdateButtonImages()
+		
+	End Sub
+	
+	Private Sub OnRadiusValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+		
+		' Changes are applied only while _isLoading is set. Otherwise the value is ignored and
+		' nothing is redrawn.
+		If _isLoading Then
+			' Buttons are matched by control name. The width box sets the largest size
+			' (RadiusPctMax) and the height box sets the smallest (RadiusPctMin).
+			If CType(sender, RenlevoControls.SpinBoxNC).Name = GetWidthSpinBox().Name Then
+				SymbolGroups.RadiusPctMax = CInt(GetWidthSpinBox().Value)
+			ElseIf CType(sender, RenlevoControls.SpinBoxNC).Name = GetHeightSpinBox().Name Then
+				SymbolGroups.RadiusPctMin = CInt(GetHeightSpinBox().Value)
+			End If
+			RefreshState()
+		End If
+		
+	End Sub
+	
+    Private Sub OnApplyClicked(ByVal sender As Object, ByVal e As System.EventArgs)
+		
+        Dim FillDescription As String
+
+        FillDescription = StringTable.ReadString(503644)
+
+		If UseAltImages Then
+			AxisHelper.ShowSymbol3DFormForImages(FillDescription, _splitButtons, SymbolGroups, _formFileName, _fillGroups, _isSymbolChanged, _selectedSymbolIndex)
+		Else
+			AxisHelper.ShowSymbolFormForImages(FillDescription, _splitButtons, SymbolGroups, _formFileName, _fillGroups, _isSymbolChanged, _selectedSymbolIndex)
+		End If
+		
+		RefreshState()
+		
+	End Sub
+	
+	Private Sub SyncGroupSymbols(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+		
+		Dim i As Integer
+		
+		If UseAltImages Then
+			' Groups 0 to MaxSymbolIndex are copied, so SymbolGroups.Group must have at least that
+			' many entries. Alternate images go to the chart defaults. Otherwise they go to the
+			' page defaults, and each path uses its own save call.
+			For i = 0 To GlobalSettings.ChartDimension.MaxSymbolIndex
+				
+				GlobalSettings.ChartDimension.Symbols(i) = CType(SymbolGroups.Group(i).Clone(), LegendStructures.SymbolStructure)
+				
+			Next i
+			GlobalSettings.ChartDimension.SaveDefaults()
+		Else
+			For i = 0 To GlobalSettings.PageDimension.MaxSymbolIndex
+				
+				GlobalSettings.PageDimension.Symbols(i) = CType(SymbolGroups.Group(i).Clone(), LegendStructures.SymbolStructure)
+				
+			Next i
+			GlobalSettings.PageDimension.StoreDefaults()
+		End If
+		
+	End Sub
+	
+End Class
+End Namespace

@@ -1,0 +1,56 @@
+Option Strict Off
+Option Explicit On
+
+Imports System.Drawing
+Imports Microsoft.VisualBasic
+Imports System.Windows.Forms
+Namespace ZENDEZO
+Partial Public NotInheritable Class ToolbarPopupFrm
+	Inherits System.Windows.Forms.Form
+	
+	Friend Enum PopupState As Integer
+		FirstOption = 0
+		SecondOption = 1
+		ThirdOption = 2
+		FourthOption = 3
+	End Enum
+	
+	
+	Private Sub OnEditTransformZeroClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+		' The popup closes before the grid command runs.
+		Close()
+		Reporting.AppHost.ActiveDataFactory.GetActiveForm().EditTransform(0, 0)
+	End Sub
+	
+	Private Sub OnEditTransformOneClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+		Close()
+		Reporting.AppHost.ActiveDataFactory.GetActiveForm().EditTransform(0, 1)
+	End Sub
+	
+	Private Sub OnEditTransformTwoClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+		Close()
+		Reporting.AppHost.ActiveDataFactory.GetActiveForm().EditTransform(0, 2)
+	End Sub
+	
+	
+	Private Sub OnSetValueFifteenClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+		Close()
+		Dim grid As GrdFrm = Reporting.AppHost.ActiveDataFactory.GetActiveForm()
+		Dim command As Integer = 15
+		grid.ExecuteEditCommand(command)
+	End Sub
+	
+	Private Sub OnAutoRecalcToggleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+		' Nothing happens unless _closeRequested is True.
+		If _closeRequested Then
+			Reporting.AppHost.ActiveDataFactory.GetActiveForm().ToggleAutoRecalcTransState()
+			' This is read after the toggle, so the button follows the new state: it is enabled
+			' only while bDataRankOrTrans is False.
+			GetApplyButton().Enabled = Not Reporting.AppHost.ActiveDataFactory.GetActiveForm()._columnSelection.bDataRankOrTrans
+			' The font keeps its family and size but drops any bold or italic.
+			GetApplyButton().Font = New Font(GetApplyButton().Font, Drawing.FontStyle.Regular)
+		End If
+	End Sub
+	
+End Class
+End Namespace

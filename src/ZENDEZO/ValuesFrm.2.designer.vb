@@ -1,0 +1,61 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class ValuesFrm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents panelNC92 As RenlevoControls.PanelNC
+    Friend WithEvents label144 As System.Windows.Forms.Label
+    Friend WithEvents panelNC94 As RenlevoControls.PanelNC
+    Friend WithEvents label145 As System.Windows.Forms.Label
+    Friend WithEvents panelNC96 As RenlevoControls.PanelNC
+    Friend WithEvents label146 As System.Windows.Forms.Label
+    Friend WithEvents panelNC98 As RenlevoControls.PanelNC
+    Friend WithEvents label147 As System.Windows.Forms.Label
+    Friend WithEvents panelNC100 As RenlevoControls.PanelNC
+    Friend WithEvents label148 As System.Windows.Forms.Label
+    Friend WithEvents panelNC102 As RenlevoControls.PanelNC
+    Friend WithEvents label149 As System.Windows.Forms.Label
+    Friend WithEvents panelNC104 As RenlevoControls.PanelNC
+    Friend WithEvents label150 As System.Windows.Forms.Label
+    Friend WithEvents panelNC106 As RenlevoControls.PanelNC
+    Friend WithEvents label151 As System.Windows.Forms.Label
+    Friend WithEvents panelNC108 As RenlevoControls.PanelNC
+    Friend WithEvents label152 As System.Windows.Forms.Label
+    Friend WithEvents panelNC110 As RenlevoControls.PanelNC
+    Friend WithEvents label153 As System.Windows.Forms.Label
+    Friend WithEvents panelNC112 As RenlevoControls.PanelNC
+    Friend WithEvents label154 As System.Windows.Forms.Label
+    Friend WithEvents panelNC114 As RenlevoControls.PanelNC
+    Friend WithEvents label155 As System.Windows.Forms.Label
+    Friend WithEvents panelNC116 As RenlevoControls.PanelNC
+    Friend WithEvents label156 As System.Windows.Forms.Label
+    Friend WithEvents panelNC118 As RenlevoControls.PanelNC
+    Friend WithEvents label157 As System.Windows.Forms.Label
+    Friend WithEvents panelNC120 As RenlevoControls.PanelNC
+    Friend WithEvents label158 As System.Windows.Forms.Label
+    Friend WithEvents panelNC122 As RenlevoControls.PanelNC
+    Friend WithEvents label159 As System.Windows.Forms.Label
+    Friend WithEvents panelNC124 As RenlevoControls.PanelNC
+    Friend WithEvents label160 As System.Windows.Forms.Label
+    Friend WithEvents panelNC126 As RenlevoControls.PanelNC
+    Friend WithEvents label161 As System.Windows.Forms.Label
+    Friend WithEvents panelNC128 As RenlevoControls.PanelNC
+    Friend WithEvents label162 As System.Windows.Forms.Label
+    Friend WithEvents panelNC130 As RenlevoControls.PanelNC
+    Friend WithEvents label163 As System.Windows.Forms.Label
+    Friend WithEvents panelNC132 As RenlevoControls.PanelNC
+    Friend WithEvents label164 As System.Windows.Forms.Label
+    Friend WithEvents panelNC134 As RenlevoControls.PanelNC
+    Friend WithEvents label165 As System.Windows.Forms.Label
+    Friend WithEvents panelNC136 As RenlevoControls.PanelNC
+    Friend WithEvents label166 As System.Windows.Forms.Label
+    Friend WithEvents panelNC138 As RenlevoControls.PanelNC
+    Friend WithEvents label167 As System.Windows.Forms.Label
+    Friend WithEvents panelNC140 As RenlevoControls.PanelNC
+    Friend WithEvents label168 As System.Windows.Forms.Label
+    Friend WithEvents panelNC142 As RenlevoControls.PanelNC
+    Friend WithEvents label169 As System.Windows.Forms.Label
+    Friend WithEvents panelNC144 As RenlevoControls.PanelNC
+    Friend WithEvents label170 As System.Windows.Forms.Label
+    Friend WithEvents panelNC146 As RenlevoControls.PanelNC
+End Class
+End Namespace

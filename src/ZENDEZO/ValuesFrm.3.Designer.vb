@@ -1,0 +1,61 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class ValuesFrm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label171 As System.Windows.Forms.Label
+    Friend WithEvents PanelNC148 As RenlevoControls.PanelNC
+    Friend WithEvents Label172 As System.Windows.Forms.Label
+    Friend WithEvents PanelNC150 As RenlevoControls.PanelNC
+    Friend WithEvents Label173 As System.Windows.Forms.Label
+    Friend WithEvents PanelNC152 As RenlevoControls.PanelNC
+    Friend WithEvents Label174 As System.Windows.Forms.Label
+    Friend WithEvents PanelNC154 As RenlevoControls.PanelNC
+    Friend WithEvents Label175 As System.Windows.Forms.Label
+    Friend WithEvents PanelNC156 As RenlevoControls.PanelNC
+    Friend WithEvents Label176 As System.Windows.Forms.Label
+    Friend WithEvents PanelNC158 As RenlevoControls.PanelNC
+    Friend WithEvents Label177 As System.Windows.Forms.Label
+    Friend WithEvents PanelNC160 As RenlevoControls.PanelNC
+    Friend WithEvents Label178 As System.Windows.Forms.Label
+    Friend WithEvents PanelNC162 As RenlevoControls.PanelNC
+    Friend WithEvents Label179 As System.Windows.Forms.Label
+    Friend WithEvents PanelNC164 As RenlevoControls.PanelNC
+    Friend WithEvents Label180 As System.Windows.Forms.Label
+    Friend WithEvents PanelNC166 As RenlevoControls.PanelNC
+    Friend WithEvents Label181 As System.Windows.Forms.Label
+    Friend WithEvents PanelNC168 As RenlevoControls.PanelNC
+    Friend WithEvents Label182 As System.Windows.Forms.Label
+    Friend WithEvents PanelNC170 As RenlevoControls.PanelNC
+    Friend WithEvents Label183 As System.Windows.Forms.Label
+    Friend WithEvents PanelNC172 As RenlevoControls.PanelNC
+    Friend WithEvents Label184 As System.Windows.Forms.Label
+    Friend WithEvents PanelNC174 As RenlevoControls.PanelNC
+    Friend WithEvents Label185 As System.Windows.Forms.Label
+    Friend WithEvents PanelNC176 As RenlevoControls.PanelNC
+    Friend WithEvents Label186 As System.Windows.Forms.Label
+    Friend WithEvents PanelNC178 As RenlevoControls.PanelNC
+    Friend WithEvents Label187 As System.Windows.Forms.Label
+    Friend WithEvents PanelNC180 As RenlevoControls.PanelNC
+    Friend WithEvents Label188 As System.Windows.Forms.Label
+    Friend WithEvents PanelNC182 As RenlevoControls.PanelNC
+    Friend WithEvents Label189 As System.Windows.Forms.Label
+    Friend WithEvents PanelNC184 As RenlevoControls.PanelNC
+    Friend WithEvents Label190 As System.Windows.Forms.Label
+    Friend WithEvents PanelNC186 As RenlevoControls.PanelNC
+    Friend WithEvents Label191 As System.Windows.Forms.Label
+    Friend WithEvents PanelNC188 As RenlevoControls.PanelNC
+    Friend WithEvents Label192 As System.Windows.Forms.Label
+    Friend WithEvents PanelNC190 As RenlevoControls.PanelNC
+    Friend WithEvents Label193 As System.Windows.Forms.Label
+    Friend WithEvents PanelNC192 As RenlevoControls.PanelNC
+    Friend WithEvents Label194 As System.Windows.Forms.Label
+    Friend WithEvents PanelNC194 As RenlevoControls.PanelNC
+    Friend WithEvents Label195 As System.Windows.Forms.Label
+    Friend WithEvents PanelNC196 As RenlevoControls.PanelNC
+    Friend WithEvents Label196 As System.Windows.Forms.Label
+    Friend WithEvents PanelNC198 As RenlevoControls.PanelNC
+    Friend WithEvents Label197 As System.Windows.Forms.Label
+    Friend WithEvents PanelNC200 As RenlevoControls.PanelNC
+    Friend WithEvents Label198 As System.Windows.Forms.Label
+End Class
+End Namespace

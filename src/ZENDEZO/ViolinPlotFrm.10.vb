@@ -1,0 +1,122 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class ViolinPlotFrm
+    Inherits System.Windows.Forms.Form
+
+#Region "Private Subs and Functions"
+
+    Private Sub OnTextBoxModified(ByVal d As Object, ByVal e As EventArgs)
+
+        ' Nothing is written back or redrawn until _isReady is True, so edits made while the form
+        ' is still being filled are ignored.
+        If Me._isReady Then
+            ' Modified is set only by user edits, and assigning Text in code clears it, so values
+            ' loaded into a box are not written back as edits.
+            If CType(d, TextBox).Modified Then
+                Dim a As TextBox = CType(d, TextBox)
+                ' Cleared at once so a later event for the same box does not apply the same edit
+                ' again.
+                a.Modified = False
+
+                Dim Lay As Integer
+                Dim LayY As Integer
+                Dim LabIndex As Integer
+                Dim IndexY As Integer
+
+                Dim Nm As String = CType(d, TextBox).Name
+
+                ' Boxes are matched by Name in this order and the first match wins, so each
+                ' handled box needs a distinct Name.
+                If Nm = CType(GetUnitTextBox(), Control).Name Then
+                    ' List positions are zero-based and the plot's collections start at 1, so
+                    ' SelectedIndex 0 selects Line(1).
+                    With Me._violinPlot.Line(GetCheckedList02().SelectedIndex + 1)
+                        .X1 = CType(GetUnitTextBox(), TextBox).Text
+                    End With
+                ElseIf Nm = CType(GetLabelTextBox(), Control).Name Then
+                    With Me._violinPlot.Line(GetCheckedList02().SelectedIndex + 1)
+                        .X2 = CType(GetLabelTextBox(), TextBox).Text
+                    End With
+                ElseIf Nm = CType(GetValueTextBox(), Control).Name Then
+                    With Me._violinPlot.Line(GetCheckedList02().SelectedIndex + 1)
+                        .Y1 = CType(GetValueTextBox(), TextBox).Text
+                    End With
+                ElseIf Nm = CType(GetTitleTextBox(), Control).Name Then
+                    With Me._violinPlot.Line(GetCheckedList02().SelectedIndex + 1)
+                        .Y2 = CType(GetTitleTextBox(), TextBox).Text
+                    End With
+                ElseIf Nm = CType(GetTextBox22(), Control).Name Then
+                    With Me._violinPlot.Labs.Comments(GetCheckedList04().SelectedIndex + 1)
+                        .Text = CType(GetTextBox22(), TextBox).Text
+                    End With
+                    ' The list item text is kept equal to the comment text.
+                    GetCheckedList04().Items(GetCheckedList04().SelectedIndex) = CType(GetTextBox22(), TextBox).Text
+                ElseIf Nm = CType(GetTextBox26(), Control).Name Then
+                    ' The comment keeps one position per layout type, and only the slot for its
+                    ' current LayType is changed.
+                    Lay = Me._violinPlot.Labs.Comments(GetCheckedList04().SelectedIndex + 1).LayType
+                    Me._violinPlot.Labs.Comments(GetCheckedList04().SelectedIndex + 1).LocationV(Lay) = CType(GetTextBox26(), TextBox).Text
+                ElseIf Nm = CType(GetTextBox24(), Control).Name Then
+                    LayY = Me._violinPlot.Labs.Comments(GetCheckedList04().SelectedIndex + 1).LayType
+                    Me._violinPlot.Labs.Comments(GetCheckedList04().SelectedIndex + 1).LocationH(LayY) = CType(GetTextBox24(), TextBox).Text
+                ElseIf Nm = CType(GetTextBox50(), Control).Name Then
+                    LabIndex = GetCheckedList03().SelectedIndex + 1
+                    With Me._violinPlot.ExtraSymbols.Ref(LabIndex)
+                        .LocationX = CType(GetTextBox50(), TextBox).Text
+                    End With
+                ElseIf Nm = CType(GetTextBox46(), Control).Name Then
+                    LabIndex = GetCheckedList03().SelectedIndex + 1
+                    With Me._violinPlot.ExtraSymbols.Ref(LabIndex)
+                        .LocationY = CType(GetTextBox46(), TextBox).Text
+                    End With
+                ElseIf Nm = CType(GetTextBox1(), Control).Name Then
+                    ' GroupOrder maps the list row to a group index, so row order may differ from
+                    ' GLab order.
+                    IndexY = Me._violinPlot.Legend.GroupOrder(GetCheckList1().SelectedIndex + 1)
+                    Me._violinPlot.Legend.GLab(IndexY).TxT.Text = CType(GetTextBox1(), TextBox).Text
+                ElseIf Nm = CType(GetTextBoxSlot19(), Control).Name Then
+                    ' _tLabIndexMap turns a list position into a TLab index. With SelectedIndex 1
+                    ' it reads _tLabIndexMap(2).
+                    With Me._violinPlot.Legend.TLab(_tLabIndexMap(GetCheckedListBoxSlot24().SelectedIndex + 1))
+                        .CombiningText = CType(GetTextBoxSlot19(), TextBox).Text
+                    End With
+                ElseIf Nm = CType(get_TitleTextBox(), Control).Name Then
+                    With Me._violinPlot.LegendBP.Lab(_bpLabIndexMap(get_GroupsListBox().SelectedIndex + 1))
+                        .CombiningText = CType(get_TitleTextBox(), TextBox).Text
+                    End With
+                ElseIf Nm = CType(GetTextBox01(), Control).Name Then
+                    Me._violinPlot.Legend.VLab(_vLabIndexMap(GetCheckedList01().SelectedIndex + 1)).TxT.Text = CType(GetTextBox01(), TextBox).Text
+                ElseIf Nm = CType(GetTextBox03(), Control).Name Then
+                    Me._violinPlot.Legend.SLab(_sLabIndexMap(GetCheckedListBox01().SelectedIndex + 1)).TxT.Text = CType(GetTextBox03(), TextBox).Text
+                ElseIf Nm = CType(GetTextBox2(), Control).Name Then
+                    IndexY = Me._violinPlot.Legend.GroupOrder(GetCheckList1().SelectedIndex + 1)
+                    Me._violinPlot.Legend.GLab(IndexY).Title.Text = CType(GetTextBox2(), TextBox).Text
+                ElseIf Nm = CType(get_SearchTextBox(), Control).Name Then
+                    Me._violinPlot.LegendBP.Lab(_bpLabIndexMap(get_GroupsListBox().SelectedIndex + 1)).TxT.Text = CType(get_SearchTextBox(), TextBox).Text
+                ElseIf Nm = CType(get_LabelTextBox(), Control).Name Then
+                    Me._violinPlot.LegendBP.Lab(_bpLabIndexMap(get_GroupsListBox().SelectedIndex + 1)).Title.Text = CType(get_LabelTextBox(), TextBox).Text
+                ElseIf Nm = CType(GetTextBoxSlot29(), Control).Name Then
+                    Me._violinPlot.Legend.TLab(_tLabIndexMap(GetCheckedListBoxSlot24().SelectedIndex + 1)).Title.Text = CType(GetTextBoxSlot29(), TextBox).Text
+                ElseIf Nm = CType(GetTextBox3(), Control).Name Then
+                    Me._violinPlot.Legend.VLab(_vLabIndexMap(GetCheckedList01().SelectedIndex + 1)).Title.Text = CType(GetTextBox3(), TextBox).Text
+                ElseIf Nm = CType(GetTextBox02(), Control).Name Then
+                    Me._violinPlot.Legend.SLab(_sLabIndexMap(GetCheckedListBox01().SelectedIndex + 1)).Title.Text = CType(GetTextBox02(), TextBox).Text
+                ElseIf Nm = CType(GetTextBox28(), Control).Name Then
+                    Me._violinPlot.HP.BinNumMinStr = CType(GetTextBox28(), TextBox).Text
+                ElseIf Nm = CType(GetTextBox38(), Control).Name Then
+                    Me._violinPlot.HP.BinIntMinStr = CType(GetTextBox38(), TextBox).Text
+                ElseIf Nm = CType(GetTextBox30(), Control).Name Then
+                    Me._violinPlot.HP.BinNumMaxStr = CType(GetTextBox30(), TextBox).Text
+                Else
+                    IndexY = Me._violinPlot.Legend.GroupOrder(GetCheckList1().SelectedIndex + 1)
+                    YTitle(IndexY)
+                End If
+                ' Redraws once after each applied edit.
+                Call Me.RunPlotWorker()
+            End If
+        End If
+    End Sub
+
+#End Region
+
+End Class
+End Namespace

@@ -1,0 +1,61 @@
+Namespace ZENDEZO2
+Partial Public NotInheritable Class FillFormatFrm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents _panelFormBack As RenlevoControls.PanelFormBack
+    Friend WithEvents _panelBlueBorder As RenlevoControls.PanelBlueBorder
+    Friend WithEvents _fillButton0 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton1 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton17 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton6 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton12 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton100 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton11 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton99 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton7 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton98 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton18 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton97 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton16 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton5 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton2 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton13 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton10 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton8 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton19 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton90 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton96 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton15 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton91 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton20 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton95 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton4 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton89 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton3 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton92 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton14 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton94 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton93 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton9 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton88 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton87 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton86 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton85 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton78 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton25 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton84 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton26 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton79 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton24 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton83 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton21 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton77 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton27 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton80 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton23 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton82 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton28 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton81 As RenlevoControls.SplitButton
+    Friend WithEvents _fillButton22 As RenlevoControls.SplitButton
+End Class
+End Namespace

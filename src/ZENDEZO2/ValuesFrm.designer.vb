@@ -1,0 +1,61 @@
+Namespace ZENDEZO2
+Partial Public NotInheritable Class ValuesFrm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents _label22 As System.Windows.Forms.Label
+    Friend WithEvents _panelNC38 As RenlevoControls.PanelNC
+    Friend WithEvents _label23 As System.Windows.Forms.Label
+    Friend WithEvents _panelNC40 As RenlevoControls.PanelNC
+    Friend WithEvents _label24 As System.Windows.Forms.Label
+    Friend WithEvents _panelNC42 As RenlevoControls.PanelNC
+    Friend WithEvents _label25 As System.Windows.Forms.Label
+    Friend WithEvents _panelNC44 As RenlevoControls.PanelNC
+    Friend WithEvents _label26 As System.Windows.Forms.Label
+    Friend WithEvents _panelNC46 As RenlevoControls.PanelNC
+    Friend WithEvents _label31 As System.Windows.Forms.Label
+    Friend WithEvents _panelNC48 As RenlevoControls.PanelNC
+    Friend WithEvents _label35 As System.Windows.Forms.Label
+    Friend WithEvents _panelNC70 As RenlevoControls.PanelNC
+    Friend WithEvents _label109 As System.Windows.Forms.Label
+    Friend WithEvents _panelNC72 As RenlevoControls.PanelNC
+    Friend WithEvents _label111 As System.Windows.Forms.Label
+    Friend WithEvents _panelNC74 As RenlevoControls.PanelNC
+    Friend WithEvents _label113 As System.Windows.Forms.Label
+    Friend WithEvents _panelNC76 As RenlevoControls.PanelNC
+    Friend WithEvents _panelNC78 As RenlevoControls.PanelNC
+    Friend WithEvents _label122 As System.Windows.Forms.Label
+    Friend WithEvents _panelNC80 As RenlevoControls.PanelNC
+    Friend WithEvents _label124 As System.Windows.Forms.Label
+    Friend WithEvents _panelNC82 As RenlevoControls.PanelNC
+    Friend WithEvents _label125 As System.Windows.Forms.Label
+    Friend WithEvents _panelNC84 As RenlevoControls.PanelNC
+    Friend WithEvents _label127 As System.Windows.Forms.Label
+    Friend WithEvents _panelNC86 As RenlevoControls.PanelNC
+    Friend WithEvents _label141 As System.Windows.Forms.Label
+    Friend WithEvents _panelNC88 As RenlevoControls.PanelNC
+    Friend WithEvents _label142 As System.Windows.Forms.Label
+    Friend WithEvents _panelNC50 As RenlevoControls.PanelNC
+    Friend WithEvents _label37 As System.Windows.Forms.Label
+    Friend WithEvents _panelNC52 As RenlevoControls.PanelNC
+    Friend WithEvents _label42 As System.Windows.Forms.Label
+    Friend WithEvents _panelNC54 As RenlevoControls.PanelNC
+    Friend WithEvents _label43 As System.Windows.Forms.Label
+    Friend WithEvents _panelNC56 As RenlevoControls.PanelNC
+    Friend WithEvents _label47 As System.Windows.Forms.Label
+    Friend WithEvents _panelNC58 As RenlevoControls.PanelNC
+    Friend WithEvents _label50 As System.Windows.Forms.Label
+    Friend WithEvents _panelNC60 As RenlevoControls.PanelNC
+    Friend WithEvents _label51 As System.Windows.Forms.Label
+    Friend WithEvents _panelNC62 As RenlevoControls.PanelNC
+    Friend WithEvents _label56 As System.Windows.Forms.Label
+    Friend WithEvents _panelNC64 As RenlevoControls.PanelNC
+    Friend WithEvents _label104 As System.Windows.Forms.Label
+    Friend WithEvents _panelNC66 As RenlevoControls.PanelNC
+    Friend WithEvents _label107 As System.Windows.Forms.Label
+    Friend WithEvents _panelNC68 As RenlevoControls.PanelNC
+    Friend WithEvents _label108 As System.Windows.Forms.Label
+    Friend WithEvents _panelNC90 As RenlevoControls.PanelNC
+    Friend WithEvents _label143 As System.Windows.Forms.Label
+    Friend WithEvents _panelNC92 As RenlevoControls.PanelNC
+End Class
+End Namespace

@@ -1,0 +1,66 @@
+Namespace ZENDEZO2
+Partial Public NotInheritable Class ViolinPlotFrm
+	Inherits System.Windows.Forms.Form
+
+	''' <summary>
+	''' Every field here is declared WithEvents so handlers can bind to it with Handles clauses.
+	''' Assigning a different control to one of these fields at run time moves those handlers onto
+	''' the new control and off the old one. A control added to the form without going through its
+	''' field gets no handlers.
+	''' </summary>
+	Friend WithEvents checkBoxFillTop As RenlevoControls.CheckBoxNC
+	Friend WithEvents checkCrossbarBottom As RenlevoControls.CheckBoxNC
+	Friend WithEvents checkMedianLine As RenlevoControls.CheckBoxNC
+	Friend WithEvents btnFormatOutlierSevereTop As RenlevoControls.ButtonNC
+	Friend WithEvents btnFormatOutlierMildTop As RenlevoControls.ButtonNC
+	Friend WithEvents panelNc165 As RenlevoControls.PanelNC
+	Friend WithEvents btnFormatMedianLine As RenlevoControls.ButtonNC
+	Friend WithEvents btnFormatBorderTop As RenlevoControls.ButtonNC
+	Friend WithEvents btnFormatFillTop As RenlevoControls.ButtonNC
+	Friend WithEvents checkMedianSymbol As RenlevoControls.CheckBoxNC
+	Friend WithEvents btnFormatMedianSymbol As RenlevoControls.ButtonNC
+	Friend WithEvents checkBoxFillBottom As RenlevoControls.CheckBoxNC
+	Friend WithEvents checkFenceBottom As RenlevoControls.CheckBoxNC
+	Friend WithEvents panelNc124 As RenlevoControls.PanelNC
+	Friend WithEvents btnFormatWhiskerTop As RenlevoControls.ButtonNC
+	Friend WithEvents checkFenceTop As RenlevoControls.CheckBoxNC
+	Friend WithEvents checkCrossbarTop As RenlevoControls.CheckBoxNC
+	Friend WithEvents btnFormatFillBottom As RenlevoControls.ButtonNC
+	Friend WithEvents panelNc169 As RenlevoControls.PanelNC
+	Friend WithEvents btnFormatWhiskerBottom As RenlevoControls.ButtonNC
+	Friend WithEvents panelNc173 As RenlevoControls.PanelNC
+	Friend WithEvents btnFormatCrossbarBottom As RenlevoControls.ButtonNC
+	Friend WithEvents panelNc153 As RenlevoControls.PanelNC
+	Friend WithEvents btnFormatCrossbarTop As RenlevoControls.ButtonNC
+	Friend WithEvents panelNc178 As RenlevoControls.PanelNC
+	Friend WithEvents panelNc1979 As RenlevoControls.PanelNC
+	Friend WithEvents labelNc62 As RenlevoControls.LabelNC
+	Friend WithEvents spinSeverePercentile As RenlevoControls.SpinBoxNC
+	Friend WithEvents spinWhiskerPercentile As RenlevoControls.SpinBoxNC
+	Friend WithEvents spinTickLengthBottom As RenlevoControls.SpinBoxNC
+	Friend WithEvents spinTickLengthTop As RenlevoControls.SpinBoxNC
+	Friend WithEvents checkBoxBorderBottom As RenlevoControls.CheckBoxNC
+	Friend WithEvents btnFormatBorderBottom As RenlevoControls.ButtonNC
+	Friend WithEvents btnFormatOutlierMildBottom As RenlevoControls.ButtonNC
+	Friend WithEvents checkOutliersMildBottom As RenlevoControls.CheckBoxNC
+	Friend WithEvents btnFormatOutlierSevereBottom As RenlevoControls.ButtonNC
+	Friend WithEvents checkOutliersSevereBottom As RenlevoControls.CheckBoxNC
+	Friend WithEvents radioWhiskerMethodPercentile As RenlevoControls.RadioButtonNC
+	Friend WithEvents radioMethodClassical As RenlevoControls.RadioButtonNC
+	Friend WithEvents labelNc69 As RenlevoControls.LabelNC
+	Friend WithEvents labelNc81 As RenlevoControls.LabelNC
+	Friend WithEvents labelNc83 As RenlevoControls.LabelNC
+	Friend WithEvents labelNc82 As RenlevoControls.LabelNC
+	Friend WithEvents checkNotched As RenlevoControls.CheckBoxNC
+	Friend WithEvents btnFormatDataOverlay As RenlevoControls.ButtonNC
+	Friend WithEvents radioWhiskerCustomBottom As RenlevoControls.RadioButtonNC
+	Friend WithEvents radioWhiskerBorderBottom As RenlevoControls.RadioButtonNC
+	Friend WithEvents radioWhiskerCustomTop As RenlevoControls.RadioButtonNC
+	Friend WithEvents radioWhiskerBorderTop As RenlevoControls.RadioButtonNC
+	Friend WithEvents radioCrossbarCustomBottom As RenlevoControls.RadioButtonNC
+	Friend WithEvents radioCrossbarBorderBottom As RenlevoControls.RadioButtonNC
+	Friend WithEvents radioCrossbarCustomTop As RenlevoControls.RadioButtonNC
+	Friend WithEvents radioCrossbarBorderTop As RenlevoControls.RadioButtonNC
+	Friend WithEvents labelNc74 As RenlevoControls.LabelNC
+End Class
+End Namespace
