@@ -1,4 +1,4 @@
-Imports ZENDEZO2
+Imports ZENDEZO
 
 Namespace Reporting
 Partial Friend Class ImportForm

@@ -27,7 +27,7 @@ Partial Module PlotRenderer3
     End Sub
 
     Public Sub EditSpinValue(ByVal Mode As Integer, ByVal SourceValue As String, ByVal LabelText As String, ByRef MinValue As Integer, ByRef MaxValue As Integer, ByRef Value As Integer, ByVal TagValue As Integer, ByRef SelectedIndex As Integer, ByRef LoessPolyIndex As Integer, ByRef SplineIndex As Integer, ByRef RegIndex As Integer, ByRef SourceDouble As Double, ByVal FormType As Integer, ByRef Cancelled As Boolean)
-        Dim SpinForm As New ZENDEZO2.SpinValueFrm(Mode)
+        Dim SpinForm As New ZENDEZO.SpinValueFrm(Mode)
         Dim SaveSelected, SaveLoess, SaveSpline, SaveReg As Integer
         Dim SaveDouble As Double
         With SpinForm
@@ -79,14 +79,14 @@ Partial Module PlotRenderer3
         ' Kept aside so the caller's symbol can be restored on cancel; the form only works on a
         ' clone.
         Dim SymbolSave As SymbolStructure = CType(Sym.Clone(), SymbolStructure)
-        Dim SymForm As ZENDEZO2.SymbolFrm = AppHost.Forms.GetSymbolForm()
+        Dim SymForm As ZENDEZO.SymbolFrm = AppHost.Forms.GetSymbolForm()
         ' The size is set before ApplyFormLayout so the layout applies to these dimensions.
         SymForm.Height = 600
         SymForm.Width = 450
         With AppHost.Forms
             Dim Frm As Form = .GetSymbolForm()
             ImageFactory.ApplyFormLayout(Frm, True)
-            .SetSymbolForm(CType(Frm, ZENDEZO2.SymbolFrm))
+            .SetSymbolForm(CType(Frm, ZENDEZO.SymbolFrm))
         End With
         SymForm.Text = Title
         SymForm.Symbol = CType(Sym.Clone(), SymbolStructure)

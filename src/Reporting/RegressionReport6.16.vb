@@ -32,7 +32,7 @@ Partial Friend NotInheritable Class RegressionReport6
             If _model.BT.Trouble <> 0 Then
                AutoReportModule.AppendFormattedNumber("",0,_reportWriter,3)
                AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1164993),0,_reportWriter,3)
-               AutoReportModule.ApplyKeepTogetherLayout(_reportWriter,MatrixPrintHelpers.Defaults.Left,True,"","",AutoReportModule.BlockKind.Default2,ZENDEZO2.Enums._Precision.Double,1.0F,0.25F,0.5F,1,0.5F,0.5F,0.5F,0.5F,0.25F,0.25F,0.25F,0.5F,0.5F)
+               AutoReportModule.ApplyKeepTogetherLayout(_reportWriter,MatrixPrintHelpers.Defaults.Left,True,"","",AutoReportModule.BlockKind.Default2,ZENDEZO.Enums._Precision.Double,1.0F,0.25F,0.5F,1,0.5F,0.5F,0.5F,0.5F,0.25F,0.25F,0.25F,0.5F,0.5F)
                Exit Sub
             End If
             ' Block 0 is the intercept and gets a row only when the model has one; later blocks
@@ -108,7 +108,7 @@ Partial Friend NotInheritable Class RegressionReport6
       AutoReportModule.ScaleColumnSpacings(t,0.5F,_reportWriter)
       AutoReportModule.SetColumnFormats(4,AutoReportModule.AutoDecimalFormatSpec.None2,_reportWriter)
 
-      AutoReportModule.ApplyKeepTogetherLayout(_reportWriter,MatrixPrintHelpers.Defaults.Left,False,"","",AutoReportModule.BlockKind.Default2,ZENDEZO2.Enums._Precision.Double,1.0F,0.25F,0.5F,1,0.5F,0.5F,0.5F,0.5F,0.25F,0.25F,0.25F,0.5F,0.5F)
+      AutoReportModule.ApplyKeepTogetherLayout(_reportWriter,MatrixPrintHelpers.Defaults.Left,False,"","",AutoReportModule.BlockKind.Default2,ZENDEZO.Enums._Precision.Double,1.0F,0.25F,0.5F,1,0.5F,0.5F,0.5F,0.5F,0.25F,0.25F,0.25F,0.5F,0.5F)
       ' Plots are drawn only when that option is set, and they are synced only when WriteSection
       ' produced lines.
       If _panelObjects(3).V(0) <> 0 Then
@@ -163,7 +163,7 @@ Partial Friend NotInheritable Class RegressionReport6
          _rowValues2(5) = ListSamples.FormatNumberValue(_model.Mat.InvDiag(_rowIndex),_model.Fmt(13))
          AutoReportModule.AddModelRow(5,_model.SkipChars,_rowValues2,ZeroPad,_reportWriter)
       Next
-      AutoReportModule.ApplyKeepTogetherLayout(_reportWriter,MatrixPrintHelpers.Defaults.Center,True,"","",AutoReportModule.BlockKind.Default2,ZENDEZO2.Enums._Precision.Double,1.0F,0.25F,0.5F,1,0.5F,0.5F,0.5F,0.5F,0.25F,0.25F,0.25F,0.5F,0.5F)
+      AutoReportModule.ApplyKeepTogetherLayout(_reportWriter,MatrixPrintHelpers.Defaults.Center,True,"","",AutoReportModule.BlockKind.Default2,ZENDEZO.Enums._Precision.Double,1.0F,0.25F,0.5F,1,0.5F,0.5F,0.5F,0.5F,0.25F,0.25F,0.25F,0.5F,0.5F)
    End Sub
 End Class
 End Namespace

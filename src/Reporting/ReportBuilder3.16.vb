@@ -41,7 +41,7 @@ Namespace Reporting
                 AutoReportModule.AppendValues(StringTable.ReadString(229366), 0, ListSamples.FormatNumberValue(Distance, Footnote), DecimalPlaces, HeKind, "", 0)
             End If
             ' The layout is applied whether statistics or the note were written.
-            AutoReportModule.ApplyKeepTogetherLayout(HeKind, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO2.Enums._Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
+            AutoReportModule.ApplyKeepTogetherLayout(HeKind, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
         End Sub
 
         Private Sub RenderTable(ByVal kind As BarChartRenderer.PlotKind, ByVal captionIndex As Integer, ByVal valueIndex As Integer)

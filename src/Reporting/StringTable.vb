@@ -13,6 +13,8 @@ Friend NotInheritable Class StringTable
             Dim nameBytes As Byte() = Convert.FromBase64String(resourceName)
             resourceName = Encoding.UTF8.GetString(nameBytes, 0, nameBytes.Length)
             Dim resourceStream As Stream = Assembly.GetExecutingAssembly().GetManifestResourceStream(resourceName)
+            ' Without its resource the store is blank: every ReadString returns an empty string.
+            If resourceStream Is Nothing Then StringData = New Byte(1746654) {} : Return
             StringData = PayloadCodec.ReadCompressedPayload(resourceStream)
         End If
     End Sub

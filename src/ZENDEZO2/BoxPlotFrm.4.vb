@@ -5,7 +5,7 @@ Imports VB = Microsoft.VisualBasic
 Imports Microsoft.VisualBasic.ControlChars
 Imports Microsoft.VisualBasic.FileIO
 
-Namespace ZENDEZO2
+Namespace ZENDEZO
 Partial Public NotInheritable Class BoxPlotFrm
     Inherits System.Windows.Forms.Form
 

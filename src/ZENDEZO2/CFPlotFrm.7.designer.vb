@@ -1,4 +1,4 @@
-Namespace ZENDEZO2
+Namespace ZENDEZO
 Partial NotInheritable Class CFPlotFrm
     Inherits System.Windows.Forms.Form
 

@@ -1,6 +1,6 @@
 Imports RenlevoControls
 
-Namespace ZENDEZO2
+Namespace ZENDEZO
 Partial Public NotInheritable Class ContourPlotFrm
     Inherits System.Windows.Forms.Form
 

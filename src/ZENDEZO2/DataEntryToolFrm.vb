@@ -1,6 +1,6 @@
 Imports RenlevoControls
 
-Namespace ZENDEZO2
+Namespace ZENDEZO
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public NotInheritable Class DataEntryToolFrm
     Inherits System.Windows.Forms.Form

@@ -1,4 +1,4 @@
-Namespace ZENDEZO2
+Namespace ZENDEZO
 Partial Public Class DataEntryToolFrm
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-Namespace ZENDEZO2
+Namespace ZENDEZO
 Partial NotInheritable Class DblDendroFrm
     Inherits System.Windows.Forms.Form
 

@@ -1,6 +1,6 @@
 Imports RenlevoControls
 
-Namespace ZENDEZO2
+Namespace ZENDEZO
 Partial Public NotInheritable Class DemingRegPlotFrm
     Inherits System.Windows.Forms.Form
     Friend WithEvents spinGLabelSymbolSize As SpinBoxNC

@@ -1,4 +1,4 @@
-Namespace ZENDEZO2
+Namespace ZENDEZO
 Partial Class DemingRegPlotFrm
     Inherits System.Windows.Forms.Form
 #Region "Windows Form Designer generated code "

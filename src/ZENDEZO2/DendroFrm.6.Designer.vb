@@ -1,4 +1,4 @@
-Namespace ZENDEZO2
+Namespace ZENDEZO
 Partial Class DendroFrm
     Inherits System.Windows.Forms.Form
 

@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Namespace ZENDEZO2
+Namespace ZENDEZO
 Partial Public NotInheritable Class GSOnePropNI
 	
 	Private _missingValue As Double

@@ -1,6 +1,6 @@
 Option Strict Off
 Option Explicit On
-Namespace ZENDEZO2
+Namespace ZENDEZO
 Partial Public NotInheritable Class GSOnePropSM
 
     Dim _missingValue As Double

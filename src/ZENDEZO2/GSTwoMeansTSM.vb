@@ -3,7 +3,7 @@ Option Explicit On
 
 Imports VB = Microsoft.VisualBasic
 
-Namespace ZENDEZO2
+Namespace ZENDEZO
 
     Partial Public NotInheritable Class GSTwoMeansTSM
 

@@ -10,7 +10,7 @@ Imports FarPoint.Win.Spread.Model
 
 Imports RenlevoControls
 
-Namespace ZENDEZO2
+Namespace ZENDEZO
 Partial Public NotInheritable Class GrdFrm
    Inherits System.Windows.Forms.Form
 

@@ -3,7 +3,7 @@ Option Explicit On
 
 Imports RenlevoControls.ExtensionMethods
 Imports Microsoft.VisualBasic.PowerPacks
-Namespace ZENDEZO2
+Namespace ZENDEZO
 Partial Public NotInheritable Class HistogramFrm
 	Inherits System.Windows.Forms.Form
 	''' <summary>

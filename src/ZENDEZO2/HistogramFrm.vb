@@ -13,7 +13,7 @@ Imports System.Drawing.Printing
 
 Imports RenlevoControls
 
-Namespace ZENDEZO2
+Namespace ZENDEZO
 Partial Public NotInheritable Class HistogramFrm
 	Inherits System.Windows.Forms.Form
 

@@ -1,7 +1,7 @@
 'RENLEVO Class user dialog.
 'Provides user with method to specify input options.
 Imports RenlevoControls
-Namespace ZENDEZO2
+Namespace ZENDEZO
 Partial Public NotInheritable Class KMPlotFrm
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-Namespace ZENDEZO2
+Namespace ZENDEZO
 Partial Public NotInheritable Class MosaicPlotFrm
 
     Inherits System.Windows.Forms.Form

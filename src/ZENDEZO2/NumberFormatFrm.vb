@@ -4,7 +4,7 @@ Imports RenlevoControls
 
 #End Region
 
-Namespace ZENDEZO2
+Namespace ZENDEZO
 Partial Public NotInheritable Class NumberFormatFrm
 
     Inherits System.Windows.Forms.Form

@@ -4,7 +4,7 @@ Option Explicit On
 Imports RenlevoControls
 
 
-Namespace ZENDEZO2
+Namespace ZENDEZO
 Partial Public NotInheritable Class ParetoFrm
 	Inherits Form
 

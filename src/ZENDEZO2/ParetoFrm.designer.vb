@@ -1,6 +1,6 @@
 Imports RenlevoControls
 
-Namespace ZENDEZO2
+Namespace ZENDEZO
 Partial Class ParetoFrm
     Inherits System.Windows.Forms.Form
 

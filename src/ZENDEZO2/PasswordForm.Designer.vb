@@ -1,6 +1,6 @@
 Imports RenlevoControls
 
-Namespace ZENDEZO2
+Namespace ZENDEZO
 Partial Public NotInheritable Class PasswordForm
     Inherits System.Windows.Forms.Form
 #Region " Windows Form Designer generated code "

@@ -3,7 +3,7 @@ Option Explicit On
 
 Imports RenlevoControls
 
-Namespace ZENDEZO2
+Namespace ZENDEZO
 Partial Public NotInheritable Class ProbPlotFrm
     Inherits System.Windows.Forms.Form
 

@@ -21,7 +21,7 @@ Imports Extreme.Mathematics.Integration
 Imports Extreme.Mathematics.Fourier
 #End Region ' Imports
 
-Namespace ZENDEZO2
+Namespace ZENDEZO
 Partial Public NotInheritable Class RosePlotFrm
     Inherits System.Windows.Forms.Form
 #Region "Windows Form Designer generated code "

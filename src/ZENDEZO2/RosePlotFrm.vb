@@ -1,7 +1,7 @@
 Imports RenlevoControls
 
 
-Namespace ZENDEZO2
+Namespace ZENDEZO
 Partial Public NotInheritable Class RosePlotFrm
     Inherits System.Windows.Forms.Form
 

@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Namespace ZENDEZO2
+Namespace ZENDEZO
 Partial Public NotInheritable Class ScatterPlot3DFrm
 	Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-Namespace ZENDEZO2
+Namespace ZENDEZO
 Partial Public NotInheritable Class SurfacePlot3DFrm
 	Inherits System.Windows.Forms.Form
 

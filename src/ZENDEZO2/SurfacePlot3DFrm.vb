@@ -1,5 +1,5 @@
 Imports RenlevoControls
-Namespace ZENDEZO2
+Namespace ZENDEZO
 Partial Public NotInheritable Class SurfacePlot3DFrm
     Inherits Form
 

@@ -1,4 +1,4 @@
-Namespace ZENDEZO2
+Namespace ZENDEZO
 Partial Class SymbolFormatFrm
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-Namespace ZENDEZO2
+Namespace ZENDEZO
 Partial NotInheritable Class VarSelFrm
     Inherits System.Windows.Forms.Form
 

@@ -5,7 +5,7 @@ Option Strict Off
 
 #End Region
 
-Namespace ZENDEZO2
+Namespace ZENDEZO
 Partial Public NotInheritable Class ViolinPlotFrm
     Inherits System.Windows.Forms.Form
 

@@ -12,7 +12,7 @@ Imports Microsoft.VisualBasic.PowerPacks
 Imports System.Threading
 Imports FarPoint.Win.Spread
 
-Namespace ZENDEZO2
+Namespace ZENDEZO
 Partial Public NotInheritable Class ViolinPlotFrm
     Inherits System.Windows.Forms.Form
 #Region "Windows Form Designer generated code "

@@ -1,5 +1,5 @@
 Imports RenlevoControls
-Namespace ZENDEZO2
+Namespace ZENDEZO
 Partial Class ViolinPlotFrm
     Inherits System.Windows.Forms.Form
 

@@ -1,6 +1,6 @@
 Imports RenlevoControls
 
-Namespace ZENDEZO2
+Namespace ZENDEZO
 Partial Class ViolinPlotFrm
 	Inherits System.Windows.Forms.Form
 
