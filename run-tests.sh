@@ -1,0 +1,33 @@
+#!/usr/bin/env bash
+# Builds the program, its stand-ins and its tests, and runs the tests under Mono inside Xvfb.
+# Installs Mono, libgdiplus and Xvfb from Debian's packages when they are missing.
+# The last line it prints reads "N passed, N failed".
+set -euo pipefail
+cd "$(dirname "$0")"
+
+missing=""
+[ -e /usr/lib/mono/4.5/Facades/System.Runtime.dll ] || missing="$missing mono-complete"
+ls /usr/lib/libgdiplus.so* /usr/lib/*/libgdiplus.so* >/dev/null 2>&1 || missing="$missing libgdiplus"
+command -v xvfb-run >/dev/null 2>&1 || missing="$missing xvfb"
+command -v xauth >/dev/null 2>&1 || missing="$missing xauth"
+if [ -n "$missing" ]; then
+  apt-get update -qq
+  DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $missing >/dev/null
+fi
+
+dotnet build tests/App.Tests/App.Tests.vbproj -nologo -v q
+packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
+runner="$packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
+
+export MONO_IOMAP=all
+status=0
+xvfb-run -a mono "$runner" tests/App.Tests/bin/Debug/net48/App.Tests.dll 2>&1 | tee /tmp/app-tests.log || status=$?
+summary=$(grep -E 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+' /tmp/app-tests.log | tail -1 || true)
+if [ -z "$summary" ]; then
+  echo "0 passed, 1 failed"
+  exit 1
+fi
+n() { echo "$summary" | sed -E "s/.*$1: ([0-9]+).*/\1/"; }
+total=$(n Total); errors=$(n Errors); failed=$(n Failed); skipped=$(n Skipped)
+echo "$((total - errors - failed - skipped)) passed, $((failed + errors)) failed"
+[ "$status" -eq 0 ] && [ "$((failed + errors))" -eq 0 ]
