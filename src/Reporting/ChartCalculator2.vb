@@ -13,11 +13,7 @@ Partial Friend NotInheritable Class ChartCalculator2
     Dim _breakParams As BreakParmType
     Dim _breakCount As Integer
     Dim _minY As Double
-    Dim _lowerSigmaBase As Double
-    Dim _adjustedCenterLine As Double
-    Dim _adjustedSigma As Double
     Dim _pageCount As Integer
-    Dim _centerLine2 As Double
     Dim _rowCount As Integer
     Dim _axisLength As Double
     Dim _tickSpacing As Double
@@ -50,11 +46,7 @@ Partial Friend NotInheritable Class ChartCalculator2
     ''' 25 fits both arrays.
     ''' </summary>
     Dim _sampleValues(25) As Double 'distributional parameters
-    Dim _centerLine As Double
-    Dim _sigmaValue As Double
-    Dim _combinedSpread As Double
     Dim _meanTable(25) As Double
-    Dim _maximumValue As Double
     Dim _d3Factor2 As Double
 
     Dim _averageRange As Double
@@ -66,9 +58,6 @@ Partial Friend NotInheritable Class ChartCalculator2
     Dim _lastItems() As Integer
     Dim _firstItems() As Integer
     Dim _standardizedValue As Double
-    Dim _estimatedFactor As Double
-    Dim _f1Constant As Double
-    Dim _kurtosis As Double
     Dim _correlation As Double
     Dim _regressionSlope As Double
     Dim _regressionIntercept As Double
@@ -245,14 +234,11 @@ Partial Friend NotInheritable Class ChartCalculator2
     Dim _rulerOffset As Double
     Dim _rulerValues() As Double
     Dim _centerMatrix(,) As Double
-    Dim _cutoffHigh As Double
     Dim _transformMatrix(,) As Double
     Dim _transformScale As Double
     Dim _residualMatrix(,) As Double
     Dim _varianceRatio As Double
     Dim _confidenceLevel As Double
-    Dim _marginOfError As Double
-    Dim _effectSize As Double 'review page2
     Dim _rulerIndex2 As Integer
     ''' <summary>
     ''' Two items, indexed 0 and 1.

@@ -24,23 +24,18 @@ Partial Friend NotInheritable Class RegressionReport6
 	Private _width As Integer
 	Private _height As Integer
 	'CB.  Equation Variables
-	Private Nax As Double
 	Private _rowNumber As Double
 	Private _remainingDf As Double
 	''' <summary>
 	''' Being Double, a zero value here makes division by it return Infinity or NaN instead of
 	''' raising an error, so a zero check must come before dividing.
 	''' </summary>
-	Private DfError As Double
 	Private _leftMargin As Double
 	Private _errorDf As Double
 	'CC.  Matrix and Array Variables
 	Private _gridValues(,) As Double
 	Private _tolerance As Double
 	Private _reportMode As Integer
-	Private AlphaPower As Double
-	Private TermPValue As Double
-	Private TermFStat As Double
 	'CD.  Print Control Variables
 	Private _panel As ZENDEZO.PanelFrm
 	'CE.  General Analysis Control variables (Set by Options form)
@@ -55,19 +50,15 @@ Partial Friend NotInheritable Class RegressionReport6
 	Private _unitLabel As String
 	'Variables Related to the Print Program
 	Private _blockIndex As Integer
-	Private TermFound As Integer
 	Private _rightOffset As Integer
 	Private _inputPlot As Reporting2.ScatPlotInType
 	Private _outputPlot As Reporting2.ScatPlotInType
 	Private _markerSize As Integer
 	Private _labelFontSize As Integer
 	Private _lastRow As Integer
-	Private DataIndex As Integer
-	Private RowIndex As Integer
 	Private _decimalPlaces As Integer
 	Private _colorIndex As Integer
 	Private _dashStyle As Integer
-	Private TableRowCount As Integer
 	'Forest Plot specific variables
 	Private _weights() As Double
 	'Variables for calculating MR-Egger results

@@ -48,9 +48,7 @@ Partial Public NotInheritable Class DescTables11
 	Private RowEnd As Integer
 	Private ColumnEnd As Integer
 	Private Extras(2) As Object
-	Private ResultIndex As Integer
 	Private OuterCount As Integer
-	Private RowDim As Integer
 	Private HasDataRow As Integer
 	Private PanelObjects() As Reporting.Reporting2.PanelObjType
 	Private IsSuppressed As Integer
@@ -58,8 +56,6 @@ Partial Public NotInheritable Class DescTables11
 	Private SkipRight As Integer
 	Private SkipTop As Integer
 	Private SkipBottom As Integer
-	Private Captions() As String
-	Private SectionCount As Integer
 	''' <summary>
 	''' Two entries, indexes 0 and 1.
 	''' </summary>

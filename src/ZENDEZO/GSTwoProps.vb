@@ -5,7 +5,6 @@ Partial Public NotInheritable Class GSTwoProps
         ''' No field here has an initializer, so numeric fields start at zero, Boolean fields at
         ''' False, and String fields and arrays at Nothing until a routine assigns them.
         ''' </summary>
-        Private Threshold As Double
         Private _alphaSpendingLabel As String
         Private _betaLabel As String
         Private _powerTarget As Double
@@ -54,14 +53,9 @@ Partial Public NotInheritable Class GSTwoProps
         ''' Format strings start as Nothing, not as an empty string, so a formatting call must not
         ''' be reached before they are set.
         ''' </summary>
-        Private SigFormat As String
         Private _xAxisTitle As String
         Private _yAxisTitle As String
         Private _legendText As String
-        Private NormFormat As String
-        Private _numberFormat As String
-        Private PropsActFormat As String
-        Private ThresholdFormat As String
         Private _formulaText As String
         Private _commentText As String
         Private _ciText As String
@@ -81,24 +75,20 @@ Partial Public NotInheritable Class GSTwoProps
         Private _groupFactors As Reporting.Factors.FactorType()
         Private _xTitleFormat As String
         Private _yTitleFormat As String
-        Private Output As Reporting.Reporting2.HeType
         Private _effectSize As Double
         Private _iterationCount As Integer
         Private _boxPlotStructure As Reporting.LegendDrawing.BoxPlotInStructure
         Private _inputKind As Enums._InputType
         Private _fontSize As Integer
         Private _pointSize As Integer
-        Private Pivot As Integer
         Private _stageIndex As Integer
         Private _rightMargin As Integer
-        Private Size As Integer
         Private FinalStage As Integer
         Private _tolerance As Double
         Private _rowSpacing As Integer
         Private _referenceValue As Reporting.Values.ValueType
         Private _columnSpacing As Integer
         Private _layoutName As String
-        Private _looks As Reporting.GroupSequentialModule.LookType()
         Private _displayFactors As Reporting.Factors.FactorType()
         Private _dateFormat As String
         Private _timeFormat As String
@@ -111,7 +101,6 @@ Partial Public NotInheritable Class GSTwoProps
         Private _tickCount As Integer
         Private _ticksPerInch As Integer
         Private _panelObjects As Reporting.Reporting2.PanelObjType()
-        Private RowBuffer As Object()
         Private _visibleRows As Integer
         Private _rowLabel As String
         Private _columnLabel As String

@@ -1137,7 +1137,6 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
     Dim _labelArray1() As RenlevoControls.LabelNC
     Dim _buttonArray1() As System.Windows.Forms.Button
     Dim _intValue20 As Integer
-    Dim _vertLabIndex() As Integer
     Dim _intValue21 As Integer
     Dim _intValue22 As Integer
     ''' <summary>

@@ -10,7 +10,6 @@ Partial Class BAPlotFrm
     Friend WithEvents checkMinorTicksBottom As RenlevoControls.CheckBoxNC
     Friend WithEvents checkMinorTicksTop As RenlevoControls.CheckBoxNC
     Friend WithEvents checkTopLabel As RenlevoControls.CheckBoxNC
-    Friend WithEvents panelNc19 As RenlevoControls.PanelNC
     ''' <summary>
     ''' Handles clauses bind to these field names at compile time, so renaming a field breaks every
     ''' handler that names it.
@@ -36,19 +35,6 @@ Partial Class BAPlotFrm
     Friend WithEvents btnClLineFmt As RenlevoControls.ButtonNC
     Friend WithEvents btnPlLineFmt As RenlevoControls.ButtonNC
     Friend WithEvents btnResidsFmt As RenlevoControls.ButtonNC
-    Friend WithEvents headingUnderline1 As RenlevoControls.HeadingUnderline
-    Friend WithEvents panelNc27 As RenlevoControls.PanelNC
-    Friend WithEvents panelNc17 As RenlevoControls.PanelNC
-    Friend WithEvents panelNc33 As RenlevoControls.PanelNC
-    Friend WithEvents label56 As RenlevoControls.LabelNC
-    Friend WithEvents label16 As RenlevoControls.LabelNC
-    Friend WithEvents headingUnderline35 As RenlevoControls.HeadingUnderline
-    Friend WithEvents panelNc30 As RenlevoControls.PanelNC
-    Friend WithEvents headingUnderline34 As RenlevoControls.HeadingUnderline
-    Friend WithEvents panelNc21 As RenlevoControls.PanelNC
-    Friend WithEvents headingUnderline33 As RenlevoControls.HeadingUnderline
-    Friend WithEvents label141 As RenlevoControls.LabelNC
-    Friend WithEvents label144 As RenlevoControls.LabelNC
     Friend WithEvents btnTopLabelShift As RenlevoControls.ButtonNC
     Friend WithEvents btnLeftLabelShift As RenlevoControls.ButtonNC
     Friend WithEvents btnTitleBottom2Shift As RenlevoControls.ButtonNC
@@ -62,13 +48,6 @@ Partial Class BAPlotFrm
     ''' Friend makes these controls reachable from any code in the same assembly, not only from this
     ''' form. Changing or removing one can affect callers outside this class.
     ''' </summary>
-    Friend WithEvents panel1 As RenlevoControls.PanelNC
-    Friend WithEvents label150 As RenlevoControls.LabelNC
-    Friend WithEvents label149 As RenlevoControls.LabelNC
-    Friend WithEvents label14 As RenlevoControls.LabelNC
-    Friend WithEvents headingUnderline11 As RenlevoControls.HeadingUnderline
-    Friend WithEvents panelNc9 As RenlevoControls.PanelNC
     Friend WithEvents btnBottomLabelShift As RenlevoControls.ButtonNC
-    Friend WithEvents comboBottomLabel As RenlevoControls.ComboBoxNC
 End Class
 End Namespace

@@ -9,37 +9,19 @@ Partial Public NotInheritable Class BAPlotFrm
     ''' new control detaches those handlers from the old one and attaches them to the new one. While
     ''' the field is Nothing, the handlers stay unwired.
     ''' </summary>
-    Friend WithEvents panelNc77 As PanelNC
-    Friend WithEvents headingUnderline37 As HeadingUnderline
     Friend WithEvents tabButton16 As ButtonOrange
-    Friend WithEvents tabPage16 As System.Windows.Forms.TabPage
     Friend WithEvents tabPanel16 As PanelLabelTop
-    Friend WithEvents labelNc10 As LabelNC
-    Friend WithEvents panelNc106 As PanelNC
-    Friend WithEvents headingUnderline46 As HeadingUnderline
-    Friend WithEvents labelNc11 As LabelNC
-    Friend WithEvents labelNc16 As LabelNC
-    Friend WithEvents headingUnderline42 As HeadingUnderline
     Friend WithEvents spinIntTransparency As SpinBoxNC
     Friend WithEvents spinBgTransparency As SpinBoxNC
-    Friend WithEvents label20 As LabelNC
-    Friend WithEvents headingUnderline44 As HeadingUnderline
-    Friend WithEvents label162 As LabelNC
-    Friend WithEvents label163 As LabelNC
-    Friend WithEvents headingUnderline43 As HeadingUnderline
     Friend WithEvents checkLegendFrame As CheckBoxNC
-    Friend WithEvents panelNc107 As PanelNC
     Friend WithEvents btnLegendFrame As SplitButton
     Friend WithEvents spinLegendTransparency As SpinBoxNC
-    Friend WithEvents label157 As LabelNC
     Friend WithEvents btnLegendFill As SplitButton
     Friend WithEvents checkLegendFill As CheckBoxNC
-    Friend WithEvents panelNc109 As PanelNC
     ''' <summary>
     ''' Declaring a menu item field does not place it in a menu. Which strip holds which item
     ''' depends on how the items are added, not on the order of these fields.
     ''' </summary>
-    Friend WithEvents contextMenuStrip1 As ContextMenuStrip
     Friend WithEvents tms61 As ToolStripMenuItem
     Friend WithEvents tms62 As ToolStripMenuItem
     Friend WithEvents tms63 As ToolStripMenuItem
@@ -55,7 +37,6 @@ Partial Public NotInheritable Class BAPlotFrm
     Friend WithEvents spinLegendShiftV As SpinBoxNC
     Friend WithEvents spinDataWidth As SpinBoxNC
     Friend WithEvents spinDataHeight As SpinBoxNC
-    Friend WithEvents contextMenuStrip2 As ContextMenuStrip
     Friend WithEvents tsm21 As ToolStripMenuItem
     Friend WithEvents tsm22 As ToolStripMenuItem
 End Class

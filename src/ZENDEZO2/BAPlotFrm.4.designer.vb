@@ -53,9 +53,6 @@ Partial Class BAPlotFrm
     Friend WithEvents Panel07 As RenlevoControls.PanelNC
     Friend WithEvents Panel08 As RenlevoControls.PanelNC
     Friend WithEvents Panel09 As RenlevoControls.PanelNC
-    Friend WithEvents Panel10 As RenlevoControls.PanelNC
-    Friend WithEvents Panel11 As RenlevoControls.PanelNC
-    Friend WithEvents Button10 As RenlevoControls.ButtonNC
     Friend WithEvents CheckBox12 As RenlevoControls.CheckBoxNC
 End Class
 End Namespace

@@ -7,7 +7,6 @@ Partial Public NotInheritable Class BAPlotFrm
     ''' is assigned. Assigning a different control moves those handlers to it, and assigning Nothing
     ''' detaches them.
     ''' </summary>
-    Friend WithEvents checkDataBarsLeft As RenlevoControls.CheckBoxNC
     Friend WithEvents checkDataBarsRight As RenlevoControls.CheckBoxNC
     Friend WithEvents checkDataBarsTop As RenlevoControls.CheckBoxNC
     Friend WithEvents checkDataBarsBottom As RenlevoControls.CheckBoxNC
@@ -18,11 +17,8 @@ Partial Public NotInheritable Class BAPlotFrm
     Friend WithEvents checkDotPlotVert As RenlevoControls.CheckBoxNC
     Friend WithEvents checkHMean As RenlevoControls.CheckBoxNC
     Friend WithEvents checkVMean As RenlevoControls.CheckBoxNC
-    Friend WithEvents panel49 As RenlevoControls.PanelNC
-    Friend WithEvents panel48 As RenlevoControls.PanelNC
     Friend WithEvents checkDataLinesRight As RenlevoControls.CheckBoxNC
     Friend WithEvents checkDataLinesBottom As RenlevoControls.CheckBoxNC
-    Friend WithEvents panelNc7 As RenlevoControls.PanelNC
     Friend WithEvents btnLeftAxisLabelFont As RenlevoControls.ButtonNC
     Friend WithEvents comboLeftLabel As RenlevoControls.ComboBoxNC
     Friend WithEvents btnTopAxisLabelFont As RenlevoControls.ButtonNC
@@ -30,7 +26,6 @@ Partial Public NotInheritable Class BAPlotFrm
     Friend WithEvents checkBottomLabel As RenlevoControls.CheckBoxNC
     Friend WithEvents checkRightLabel As RenlevoControls.CheckBoxNC
     Friend WithEvents checkLeftLabel As RenlevoControls.CheckBoxNC
-    Friend WithEvents panel50 As RenlevoControls.PanelNC
     Friend WithEvents checkRightLine As RenlevoControls.CheckBoxNC
     Friend WithEvents checkLeftLine As RenlevoControls.CheckBoxNC
     Friend WithEvents btnTopMinorTick As RenlevoControls.ButtonNC

@@ -7,48 +7,29 @@ Partial Class BarChart3DFrm
     Friend WithEvents RadioOption2 As RenlevoControls.RadioButtonNC
     Friend WithEvents PanelContainer1 As RenlevoControls.PanelNC
     Friend WithEvents ActionButton As RenlevoControls.ButtonNC
-    Friend WithEvents Label1 As RenlevoControls.LabelNC
     Friend WithEvents MenuItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents CheckBox1 As RenlevoControls.CheckBoxNC
     Friend WithEvents ChartControl As Nevron.Chart.WinForm.NChartControl
     Friend WithEvents OrangeButton As RenlevoControls.ButtonOrange
     Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
     Friend WithEvents TopLabelPanel As RenlevoControls.PanelLabelTop
-    Friend WithEvents Panel2 As RenlevoControls.PanelNC
-    Friend WithEvents Panel3 As RenlevoControls.PanelNC
     Friend WithEvents SpinBox1 As RenlevoControls.SpinBoxNC
-    Friend WithEvents Label2 As RenlevoControls.LabelNC
     Friend WithEvents SpinBox2 As RenlevoControls.SpinBoxNC
-    Friend WithEvents Label3 As RenlevoControls.LabelNC
-    Friend WithEvents SplitButton1 As RenlevoControls.SplitButton
-    Friend WithEvents Label4 As RenlevoControls.LabelNC
-    Friend WithEvents SplitButton2 As RenlevoControls.SplitButton
-    Friend WithEvents Label5 As RenlevoControls.LabelNC
-    Friend WithEvents Panel4 As RenlevoControls.PanelNC
     Friend WithEvents SpinBox3 As RenlevoControls.SpinBoxNC
     Friend WithEvents Label6 As RenlevoControls.LabelNC
     Friend WithEvents SpinBox4 As RenlevoControls.SpinBoxNC
     Friend WithEvents Label7 As RenlevoControls.LabelNC
     Friend WithEvents SplitButton3 As RenlevoControls.SplitButton
     Friend WithEvents Label8 As RenlevoControls.LabelNC
-    Friend WithEvents SplitButton4 As RenlevoControls.SplitButton
     Friend WithEvents Label9 As RenlevoControls.LabelNC
     Friend WithEvents HeadingUnderline As RenlevoControls.HeadingUnderline
-    Friend WithEvents CheckBox2 As RenlevoControls.CheckBoxNC
-    Friend WithEvents CheckBox3 As RenlevoControls.CheckBoxNC
-    Friend WithEvents Panel5 As RenlevoControls.PanelNC
-    Friend WithEvents Panel6 As RenlevoControls.PanelNC
     Friend WithEvents SpinBox5 As RenlevoControls.SpinBoxNC
     Friend WithEvents Label10 As RenlevoControls.LabelNC
     Friend WithEvents SpinBox6 As RenlevoControls.SpinBoxNC
     Friend WithEvents Label11 As RenlevoControls.LabelNC
     Friend WithEvents SplitButton5 As RenlevoControls.SplitButton
     Friend WithEvents Label12 As RenlevoControls.LabelNC
-    Friend WithEvents SplitButton6 As RenlevoControls.SplitButton
     Friend WithEvents Label13 As RenlevoControls.LabelNC
-    Friend WithEvents Panel7 As RenlevoControls.PanelNC
     Friend WithEvents SpinBox7 As RenlevoControls.SpinBoxNC
-    Friend WithEvents Label14 As RenlevoControls.LabelNC
     Friend WithEvents SpinBox8 As RenlevoControls.SpinBoxNC
     Friend WithEvents Label15 As RenlevoControls.LabelNC
     Friend WithEvents SplitButton7 As RenlevoControls.SplitButton

@@ -9,10 +9,7 @@ Partial Public NotInheritable Class BarChart3DFrm
     ''' to the new control and unhooks the old one. Friend makes each control reachable from any
     ''' code in the same assembly, not just this form.
     ''' </summary>
-    Friend WithEvents Show3DCheckBox As RenlevoControls.CheckBoxNC
-    Friend WithEvents ShowLegendCheckBox As RenlevoControls.CheckBoxNC
     Friend WithEvents ChartStyleComboBox As RenlevoControls.ComboBoxNC
-    Friend WithEvents OkButton As RenlevoControls.ButtonNC
     Friend WithEvents DataTabPage As System.Windows.Forms.TabPage
     Friend WithEvents HeaderPanel As RenlevoControls.PanelLabelTop
     Friend WithEvents OptionsTabPage As System.Windows.Forms.TabPage
@@ -22,10 +19,6 @@ Partial Public NotInheritable Class BarChart3DFrm
     Friend WithEvents PrintButton As RenlevoControls.ButtonNC
     Friend WithEvents CloseButton As RenlevoControls.ButtonNC
     Friend WithEvents BorderPanel As RenlevoControls.PanelBlueBorder
-    Friend WithEvents PreviewPanel As RenlevoControls.PanelNC
-    Friend WithEvents ChartPanel As RenlevoControls.PanelNC
-    Friend WithEvents LegendPanel As RenlevoControls.PanelNC
-    Friend WithEvents AxisPanel As RenlevoControls.PanelNC
     Friend WithEvents ColorButton As RenlevoControls.ButtonOrange
     Friend WithEvents FontButton As RenlevoControls.ButtonOrange
     Friend WithEvents ColorsTabPage As System.Windows.Forms.TabPage

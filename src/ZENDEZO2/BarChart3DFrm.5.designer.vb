@@ -2,24 +2,18 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class BarChart3DFrm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents label20 As RenlevoControls.LabelNC
     Friend WithEvents btnBackgroundFill As RenlevoControls.SplitButton
     Friend WithEvents checkBackgroundFill As RenlevoControls.CheckBoxNC
     Friend WithEvents checkBackgroundFrame As RenlevoControls.CheckBoxNC
-    Friend WithEvents headingUnderline42 As RenlevoControls.HeadingUnderline
     Friend WithEvents panelGridLinesX As RenlevoControls.PanelNC
-    Friend WithEvents panelNc58 As RenlevoControls.PanelNC
     Friend WithEvents btnFillStripsX As RenlevoControls.SplitButton
-    Friend WithEvents labelNc103 As RenlevoControls.LabelNC
     Friend WithEvents spinFillStripsTransparencyX As RenlevoControls.SpinBoxNC
     Friend WithEvents btnGridMajorH As RenlevoControls.SplitButton
     Friend WithEvents headingGridLinesX As RenlevoControls.HeadingUnderline
     Friend WithEvents checkMajorGridX As RenlevoControls.CheckBoxNC
     Friend WithEvents checkFillStripsX As RenlevoControls.CheckBoxNC
     Friend WithEvents panelGridLinesY As RenlevoControls.PanelNC
-    Friend WithEvents panelNc59 As RenlevoControls.PanelNC
     Friend WithEvents btnFillStripsY As RenlevoControls.SplitButton
-    Friend WithEvents labelNc104 As RenlevoControls.LabelNC
     Friend WithEvents spinFillStripsTransparencyY As RenlevoControls.SpinBoxNC
     Friend WithEvents checkFillStripsY As RenlevoControls.CheckBoxNC
     Friend WithEvents btnGridMinorV As RenlevoControls.SplitButton
@@ -28,9 +22,7 @@ Partial Public NotInheritable Class BarChart3DFrm
     Friend WithEvents checkMinorGridY As RenlevoControls.CheckBoxNC
     Friend WithEvents checkMajorGridY As RenlevoControls.CheckBoxNC
     Friend WithEvents panelGridLinesZ As RenlevoControls.PanelNC
-    Friend WithEvents panelNc60 As RenlevoControls.PanelNC
     Friend WithEvents btnFillStripsZ As RenlevoControls.SplitButton
-    Friend WithEvents labelNc105 As RenlevoControls.LabelNC
     Friend WithEvents spinFillStripsTransparencyZ As RenlevoControls.SpinBoxNC
     Friend WithEvents checkFillStripsZ As RenlevoControls.CheckBoxNC
     Friend WithEvents btnGridMajorZ As RenlevoControls.SplitButton
@@ -39,24 +31,15 @@ Partial Public NotInheritable Class BarChart3DFrm
     Friend WithEvents cmdStopConnect As RenlevoControls.ButtonOrange
     Friend WithEvents tabPage8 As System.Windows.Forms.TabPage
     Friend WithEvents tabPanel8 As RenlevoControls.PanelLabelTop
-    Friend WithEvents panelNc37 As RenlevoControls.PanelNC
     Friend WithEvents btnZFrontMajorTick As RenlevoControls.ButtonNC
-    Friend WithEvents panelNc38 As RenlevoControls.PanelNC
     Friend WithEvents btnZFrontRefLabShift As RenlevoControls.ButtonNC
     Friend WithEvents btnZFrontRefLabFont As RenlevoControls.ButtonNC
     Friend WithEvents checkZFrontTickLabels As RenlevoControls.CheckBoxNC
-    Friend WithEvents headingUnderline7 As RenlevoControls.HeadingUnderline
     Friend WithEvents checkZFrontMajorTicks As RenlevoControls.CheckBoxNC
-    Friend WithEvents panelNc39 As RenlevoControls.PanelNC
-    Friend WithEvents headingUnderline29 As RenlevoControls.HeadingUnderline
     Friend WithEvents checkZFrontLine As RenlevoControls.CheckBoxNC
-    Friend WithEvents panelNc41 As RenlevoControls.PanelNC
-    Friend WithEvents labelNc106 As RenlevoControls.LabelNC
     Friend WithEvents comboZFrontCrossesY As RenlevoControls.ComboBoxNC
-    Friend WithEvents labelNc62 As RenlevoControls.LabelNC
     Friend WithEvents btnZFrontAxisLine As RenlevoControls.SplitButton
     Friend WithEvents comboZFrontCrossesX As RenlevoControls.ComboBoxNC
-    Friend WithEvents panelNc42 As RenlevoControls.PanelNC
 
 End Class
 End Namespace

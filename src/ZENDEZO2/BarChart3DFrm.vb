@@ -11,12 +11,6 @@ Partial Public NotInheritable Class BarChart3DFrm
     ''' field means changing every Handles clause that names it, or the code will not compile.
     ''' Friend access lets any code in the same assembly reach these controls directly.
     ''' </summary>
-    Friend WithEvents panelFormBack1 As RenlevoControls.PanelFormBack
-    Friend WithEvents splitContainer1 As System.Windows.Forms.SplitContainer
-    Friend WithEvents splitContainer2 As System.Windows.Forms.SplitContainer
-    Friend WithEvents panelBlueBorder1 As RenlevoControls.PanelBlueBorder
-    Friend WithEvents tabButtonsPanel As RenlevoControls.PanelNC
-    Friend WithEvents panelBlueBorder2 As RenlevoControls.PanelBlueBorder
     Friend WithEvents panelButtons As RenlevoControls.PanelNC
     Friend WithEvents btnCancel As RenlevoControls.ButtonNC
     Friend WithEvents btnOk As RenlevoControls.ButtonNC
@@ -25,7 +19,6 @@ Partial Public NotInheritable Class BarChart3DFrm
     Friend WithEvents tabButton9 As RenlevoControls.ButtonOrange
     Friend WithEvents tabButton4 As RenlevoControls.ButtonOrange
     Friend WithEvents tabButton7 As RenlevoControls.ButtonOrange
-    Friend WithEvents tabControl1 As System.Windows.Forms.TabControl
     Friend WithEvents tabPage4 As System.Windows.Forms.TabPage
     Friend WithEvents tabPanel4 As RenlevoControls.PanelLabelTop
     Friend WithEvents tabPage7 As System.Windows.Forms.TabPage
@@ -36,21 +29,6 @@ Partial Public NotInheritable Class BarChart3DFrm
     ''' A ToolTip is a component, not a control, so it never belongs to a Controls collection. Its
     ''' text is attached to each control separately through SetToolTip.
     ''' </summary>
-    Friend WithEvents toolTip1 As System.Windows.Forms.ToolTip
-    Friend WithEvents panelBlueTop1 As RenlevoControls.PanelBlueTop
-    Friend WithEvents headingLine3 As RenlevoControls.HeadingLine
-    Friend WithEvents headingUnderline27 As RenlevoControls.HeadingUnderline
-    Friend WithEvents headingUnderline28 As RenlevoControls.HeadingUnderline
-    Friend WithEvents comboBoxNc4 As RenlevoControls.ComboBoxNC
-    Friend WithEvents comboBoxNc5 As RenlevoControls.ComboBoxNC
-    Friend WithEvents panel33 As RenlevoControls.PanelNC
-    Friend WithEvents comboBoxNc6 As RenlevoControls.ComboBoxNC
-    Friend WithEvents button1 As RenlevoControls.ButtonNC
-    Friend WithEvents panel35 As RenlevoControls.PanelNC
-    Friend WithEvents checkBox4 As RenlevoControls.CheckBoxNC
-    Friend WithEvents checkBox5 As RenlevoControls.CheckBoxNC
-    Friend WithEvents comboBoxNc7 As RenlevoControls.ComboBoxNC
-    Friend WithEvents button10 As RenlevoControls.ButtonNC
     Friend WithEvents btnTitleTop1Font As RenlevoControls.ButtonNC
     Friend WithEvents checkTitleTop1 As RenlevoControls.CheckBoxNC
     Friend WithEvents btnTitleBottom2Font As RenlevoControls.ButtonNC

@@ -9,7 +9,6 @@ Partial Public NotInheritable Class BarChartFrm
     ''' one of these fields moves those handlers to the new control and detaches them from the old
     ''' one.
     ''' </summary>
-    Friend WithEvents _label111 As RenlevoControls.LabelNC
     Friend WithEvents _headingLine4 As RenlevoControls.HeadingLine
     Friend WithEvents _label108 As RenlevoControls.LabelNC
     Friend WithEvents _comboYAxisMax As RenlevoControls.ComboBoxNC
@@ -63,7 +62,6 @@ Partial Public NotInheritable Class BarChartFrm
     ''' </summary>
     Private WithEvents _menuFile As System.Windows.Forms.ToolStripMenuItem
     Private WithEvents _menuFileNew As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _toolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
 #End Region
 
 End Class

@@ -17,7 +17,6 @@ Partial Class BoxPlotFrm
     Friend WithEvents RenderWorker As System.ComponentModel.BackgroundWorker
     Friend WithEvents CloseButton As RenlevoControls.ButtonNC
     Friend WithEvents TitleLabel As RenlevoControls.LabelNC
-    Friend WithEvents GroupComboBox As RenlevoControls.ComboBoxNC
     Friend WithEvents SummaryPanel As RenlevoControls.PanelNC
     Friend WithEvents NotesTextBox As System.Windows.Forms.RichTextBox
     Friend WithEvents StatsPanel As RenlevoControls.PanelNC
@@ -26,7 +25,6 @@ Partial Class BoxPlotFrm
     Private WithEvents SaveMenuItem As ToolStripMenuItem
     Friend WithEvents FileMenuSeparator As ToolStripSeparator
     Private WithEvents ExportMenuItem As ToolStripMenuItem
-    Private WithEvents PrintMenuItem As ToolStripMenuItem
     Private WithEvents PrintMenuSeparator As ToolStripSeparator
     Private WithEvents HelpMenuItem As ToolStripMenuItem
     Private WithEvents AboutMenuItem As ToolStripMenuItem

@@ -5,8 +5,6 @@ Namespace ZENDEZO
         Friend WithEvents label74 As RenlevoControls.LabelNC
         Friend WithEvents spinPctWidthTop As RenlevoControls.SpinBoxNC
         Friend WithEvents spinPctWidthBottom As RenlevoControls.SpinBoxNC
-        Friend WithEvents panelNC181 As RenlevoControls.PanelNC
-        Friend WithEvents headingUnderline41 As RenlevoControls.HeadingUnderline
         Friend WithEvents spinGapGroup As RenlevoControls.SpinBoxNC
         Friend WithEvents spinGapSubgroup As RenlevoControls.SpinBoxNC
         Friend WithEvents spinNumGrp2s As RenlevoControls.SpinBoxNC
@@ -23,8 +21,6 @@ Namespace ZENDEZO
         Friend WithEvents checkGrid75 As RenlevoControls.CheckBoxNC
         Friend WithEvents checkGrid25 As RenlevoControls.CheckBoxNC
         Friend WithEvents checkGrid50 As RenlevoControls.CheckBoxNC
-        Friend WithEvents label150 As RenlevoControls.LabelNC
-        Friend WithEvents label149 As RenlevoControls.LabelNC
         Friend WithEvents label14b As RenlevoControls.LabelNC
         Friend WithEvents panelWhiskerBelowMedian As RenlevoControls.PanelNC
         Friend WithEvents radioMedianCustom As RenlevoControls.RadioButtonNC
@@ -41,21 +37,9 @@ Namespace ZENDEZO
         Friend WithEvents btnConnectBetween25 As RenlevoControls.ButtonNC
         Friend WithEvents btnConnectWithin25 As RenlevoControls.ButtonNC
         Friend WithEvents checkConnectWithin25 As RenlevoControls.CheckBoxNC
-        Friend WithEvents panelNC182 As RenlevoControls.PanelNC
-        Friend WithEvents headingUnderline1 As RenlevoControls.HeadingUnderline
         Friend WithEvents label37 As RenlevoControls.LabelNC
         Friend WithEvents label40 As RenlevoControls.LabelNC
         Friend WithEvents label39 As RenlevoControls.LabelNC
-        Friend WithEvents panel6 As RenlevoControls.PanelNC
-        Friend WithEvents headingLine1 As RenlevoControls.HeadingLine
-        Friend WithEvents panelNC125 As RenlevoControls.PanelNC
-        Friend WithEvents panelNC126 As RenlevoControls.PanelNC
-        Friend WithEvents headingUnderline7 As RenlevoControls.HeadingUnderline
-        Friend WithEvents panelNC205 As RenlevoControls.PanelNC
-        Friend WithEvents panelNC100 As RenlevoControls.PanelNC
-        Friend WithEvents headingLine6 As RenlevoControls.HeadingLine
         Friend WithEvents label68 As RenlevoControls.LabelNC
-        Friend WithEvents headingLine7 As RenlevoControls.HeadingLine
-        Friend WithEvents panelNC151 As RenlevoControls.PanelNC
     End Class
 End Namespace

@@ -14,7 +14,6 @@ Partial Public NotInheritable Class BoxPlotFrm
     Friend WithEvents checkMedianLine As RenlevoControls.CheckBoxNC
     Friend WithEvents btnFormatOutlierSevereTop As RenlevoControls.ButtonNC
     Friend WithEvents btnFormatOutlierMildTop As RenlevoControls.ButtonNC
-    Friend WithEvents panelNC165 As RenlevoControls.PanelNC
     Friend WithEvents btnFormatMedianLine As RenlevoControls.ButtonNC
     Friend WithEvents btnFormatBorderTop As RenlevoControls.ButtonNC
     Friend WithEvents btnFormatFillTop As RenlevoControls.ButtonNC
@@ -22,19 +21,13 @@ Partial Public NotInheritable Class BoxPlotFrm
     Friend WithEvents btnFormatMedianSymbol As RenlevoControls.ButtonNC
     Friend WithEvents checkBoxFillBottom As RenlevoControls.CheckBoxNC
     Friend WithEvents checkFenceBottom As RenlevoControls.CheckBoxNC
-    Friend WithEvents panelNC124 As RenlevoControls.PanelNC
     Friend WithEvents btnFormatWhiskerTop As RenlevoControls.ButtonNC
     Friend WithEvents checkFenceTop As RenlevoControls.CheckBoxNC
     Friend WithEvents checkCrossbarTop As RenlevoControls.CheckBoxNC
     Friend WithEvents btnFormatFillBottom As RenlevoControls.ButtonNC
-    Friend WithEvents panelNC169 As RenlevoControls.PanelNC
     Friend WithEvents btnFormatWhiskerBottom As RenlevoControls.ButtonNC
-    Friend WithEvents panelNC173 As RenlevoControls.PanelNC
     Friend WithEvents btnFormatCrossbarBottom As RenlevoControls.ButtonNC
-    Friend WithEvents panelNC153 As RenlevoControls.PanelNC
     Friend WithEvents btnFormatCrossbarTop As RenlevoControls.ButtonNC
-    Friend WithEvents panelNC178 As RenlevoControls.PanelNC
-    Friend WithEvents panelNC1979 As RenlevoControls.PanelNC
     Friend WithEvents label62 As RenlevoControls.LabelNC
     Friend WithEvents spinSeverePercentile As RenlevoControls.SpinBoxNC
     Friend WithEvents spinWhiskerPercentile As RenlevoControls.SpinBoxNC

@@ -14,27 +14,21 @@ Partial Public NotInheritable Class BoxPlotFrm
     ''' the field is assigned and detached when it is reassigned or set to Nothing. Swapping in a
     ''' new control instance moves those handlers to the new one.
     ''' </summary>
-    Friend WithEvents checkLegendNewColGroup As RenlevoControls.CheckBoxNC
-    Friend WithEvents panelNC137 As RenlevoControls.PanelNC
     Friend WithEvents spinGLabelSymbolSizeI As RenlevoControls.SpinBoxNC
-    Friend WithEvents label176 As RenlevoControls.LabelNC
     Friend WithEvents checkGLabelCustomSize As RenlevoControls.CheckBoxNC
     Friend WithEvents checkGLabelCustomLabel As RenlevoControls.CheckBoxNC
     Friend WithEvents checkGLabelCustomLayout As RenlevoControls.CheckBoxNC
     Friend WithEvents checkGLabelCustomFont As RenlevoControls.CheckBoxNC
-    Friend WithEvents headingUnderline54 As RenlevoControls.HeadingUnderline
     ''' <summary>
     ''' A CheckedListBox tracks each item's checked state separately from its selection. Read
     ''' CheckedItems or GetItemChecked, not SelectedItems, to get the ticked entries.
     ''' </summary>
     Friend WithEvents listBoxGroupLegend As System.Windows.Forms.CheckedListBox
-    Friend WithEvents panelNC81 As RenlevoControls.PanelNC
     Friend WithEvents spinVLabVSpace As RenlevoControls.SpinBoxNC
     Friend WithEvents spinVLabelLengthI As RenlevoControls.SpinBoxNC
     Friend WithEvents spinVLabelWidthI As RenlevoControls.SpinBoxNC
     Friend WithEvents btnVLabelShiftI As RenlevoControls.ButtonNC
     Friend WithEvents btnVLabelFontI As RenlevoControls.ButtonNC
-    Friend WithEvents panelNC118 As RenlevoControls.PanelNC
     Friend WithEvents btnLegendTitleLayoutValue As RenlevoControls.ButtonNC
     Friend WithEvents btnLegendTitleFontValue As RenlevoControls.ButtonNC
     Friend WithEvents textBoxLegendTitleValue As RenlevoControls.TextBoxNC
@@ -42,40 +36,30 @@ Partial Public NotInheritable Class BoxPlotFrm
     Friend WithEvents checkLegendVSpaceValue As RenlevoControls.CheckBoxNC
     Friend WithEvents checkLegendNewColValue As RenlevoControls.CheckBoxNC
     Friend WithEvents textBoxValueLineLabel As RenlevoControls.TextBoxNC
-    Friend WithEvents label186 As RenlevoControls.LabelNC
     Friend WithEvents checkVLabCustomLength As RenlevoControls.CheckBoxNC
     Friend WithEvents checkVLabCustomWidth As RenlevoControls.CheckBoxNC
     Friend WithEvents checkVLabCustomLayout As RenlevoControls.CheckBoxNC
     Friend WithEvents checkVLabCustomFont As RenlevoControls.CheckBoxNC
-    Friend WithEvents panelNC98 As RenlevoControls.PanelNC
-    Friend WithEvents panelNC99 As RenlevoControls.PanelNC
     Friend WithEvents spinRLabVSpace As RenlevoControls.SpinBoxNC
     Friend WithEvents btnSLabelShiftI As RenlevoControls.ButtonNC
     Friend WithEvents btnSLabelFontI As RenlevoControls.ButtonNC
-    Friend WithEvents panelNC130 As RenlevoControls.PanelNC
     Friend WithEvents btnLegendTitleLayoutRefSym As RenlevoControls.ButtonNC
     Friend WithEvents btnLegendTitleFontRefSym As RenlevoControls.ButtonNC
     Friend WithEvents textBoxLegendTitleRefSym As RenlevoControls.TextBoxNC
     Friend WithEvents checkLegendTitleRefSym As RenlevoControls.CheckBoxNC
     Friend WithEvents checkLegendVSpaceRefSym As RenlevoControls.CheckBoxNC
     Friend WithEvents checkLegendNewColRefSym As RenlevoControls.CheckBoxNC
-    Friend WithEvents panelNC140 As RenlevoControls.PanelNC
     ''' <summary>
     ''' Renaming a WithEvents field also means renaming every Handles clause that refers to it, or
     ''' the build fails.
     ''' </summary>
     Friend WithEvents spinBox42 As RenlevoControls.SpinBoxNC
-    Friend WithEvents label222 As RenlevoControls.LabelNC
     Friend WithEvents checkSLabelCustomSize As RenlevoControls.CheckBoxNC
     Friend WithEvents textBoxRefSymbolLabel As RenlevoControls.TextBoxNC
-    Friend WithEvents label205 As RenlevoControls.LabelNC
     Friend WithEvents checkSLabCustomLayout As RenlevoControls.CheckBoxNC
     Friend WithEvents checkSLabCustomFont As RenlevoControls.CheckBoxNC
     Friend WithEvents listBoxLegendExtraSymbols As System.Windows.Forms.CheckedListBox
-    Friend WithEvents headingUnderline62 As RenlevoControls.HeadingUnderline
-    Friend WithEvents headingLine16 As RenlevoControls.HeadingLine
     Friend WithEvents tabButton18 As RenlevoControls.ButtonOrange
     Friend WithEvents tabPage0 As System.Windows.Forms.TabPage
-    Friend WithEvents tabPanel18 As RenlevoControls.PanelLabelTop
 End Class
 End Namespace

@@ -8,10 +8,7 @@ Partial Class CFPlotFrm
     Friend WithEvents TitleUnderline As RenlevoControls.HeadingUnderline
     Friend WithEvents GridCheckBox As RenlevoControls.CheckBoxNC
     Friend WithEvents PlotPanel As RenlevoControls.PanelNC
-    Friend WithEvents ExportSplitButton2 As RenlevoControls.SplitButton
     Friend WithEvents MinSpinBox As RenlevoControls.SpinBoxNC
-    Friend WithEvents LegendLabel As RenlevoControls.LabelNC
-    Friend WithEvents PrintSplitButton As RenlevoControls.SplitButton
     Friend WithEvents LegendCheckBox As RenlevoControls.CheckBoxNC
     Friend WithEvents ToolPanel As RenlevoControls.PanelNC
     Friend WithEvents PlotContextMenu As ContextMenuStrip

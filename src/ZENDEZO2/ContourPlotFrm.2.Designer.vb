@@ -2,7 +2,6 @@ Namespace ZENDEZO
 Partial Class ContourPlotFrm
      Inherits System.Windows.Forms.Form
 
-    Friend WithEvents topLineCheck As RenlevoControls.CheckBoxNC
     Friend WithEvents tickLabelsBottomCheck As RenlevoControls.CheckBoxNC
     Friend WithEvents tickLabelsTopCheck As RenlevoControls.CheckBoxNC
     Friend WithEvents majorTicksBottomCheck As RenlevoControls.CheckBoxNC
@@ -21,7 +20,6 @@ Partial Class ContourPlotFrm
     Friend WithEvents line1HortSplit As RenlevoControls.SplitButton
     Friend WithEvents gridMinorHSplit As RenlevoControls.SplitButton
     Friend WithEvents gridMajorHSplit As RenlevoControls.SplitButton
-    Friend WithEvents headingUnderline1 As RenlevoControls.HeadingUnderline
     Friend WithEvents panel27Nc As RenlevoControls.PanelNC
     Friend WithEvents panel17Nc As RenlevoControls.PanelNC
     Friend WithEvents topLabelShiftButton As RenlevoControls.ButtonNC
@@ -34,10 +32,6 @@ Partial Class ContourPlotFrm
     Friend WithEvents bottomRefLabShiftButton As RenlevoControls.ButtonNC
     Friend WithEvents legendShiftButton As RenlevoControls.ButtonNC
     Friend WithEvents panel1Nc As RenlevoControls.PanelNC
-    Friend WithEvents label150 As RenlevoControls.LabelNC
-    Friend WithEvents label149 As RenlevoControls.LabelNC
-    Friend WithEvents label14 As RenlevoControls.LabelNC
-    Friend WithEvents headingUnderline11 As RenlevoControls.HeadingUnderline
     Friend WithEvents panel9Nc As RenlevoControls.PanelNC
     Friend WithEvents bottomLabelShiftButton As RenlevoControls.ButtonNC
     Friend WithEvents bottomLabelCombo As RenlevoControls.ComboBoxNC

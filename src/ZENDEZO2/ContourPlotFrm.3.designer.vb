@@ -21,11 +21,6 @@ Partial Class ContourPlotFrm
     Friend WithEvents titleLeft1Check As RenlevoControls.CheckBoxNC
     Friend WithEvents titleLeft2Check As RenlevoControls.CheckBoxNC
     Friend WithEvents panel12Nc As RenlevoControls.PanelNC
-    Friend WithEvents headingUnderline14 As RenlevoControls.HeadingUnderline
-    Friend WithEvents label146 As RenlevoControls.LabelNC
-    Friend WithEvents label151 As RenlevoControls.LabelNC
-    Friend WithEvents label160 As RenlevoControls.LabelNC
-    Friend WithEvents label161 As RenlevoControls.LabelNC
     Friend WithEvents spinBorderTop As RenlevoControls.SpinBoxNC
     Friend WithEvents spinBorderBottom As RenlevoControls.SpinBoxNC
     Friend WithEvents spinBorderRight As RenlevoControls.SpinBoxNC
@@ -33,16 +28,8 @@ Partial Class ContourPlotFrm
     Friend WithEvents tabButton9 As RenlevoControls.ButtonOrange
     Friend WithEvents tabPage9 As System.Windows.Forms.TabPage
     Friend WithEvents tabPanel9 As RenlevoControls.PanelLabelTop
-    Friend WithEvents panelBlueBorder3 As RenlevoControls.PanelBlueBorder
     Friend WithEvents panel40Nc As RenlevoControls.PanelNC
-    Friend WithEvents headingUnderline17 As RenlevoControls.HeadingUnderline
-    Friend WithEvents labelNc29 As RenlevoControls.LabelNC
-    Friend WithEvents labelNc30 As RenlevoControls.LabelNC
-    Friend WithEvents labelNc31 As RenlevoControls.LabelNC
-    Friend WithEvents labelNc34 As RenlevoControls.LabelNC
     Friend WithEvents panel10Nc As RenlevoControls.PanelNC
-    Friend WithEvents headingUnderline12 As RenlevoControls.HeadingUnderline
-    Friend WithEvents labelNc6 As RenlevoControls.LabelNC
     Friend WithEvents panel37Nc As RenlevoControls.PanelNC
     Friend WithEvents panel32Nc As RenlevoControls.PanelNC
     Friend WithEvents panel31Nc As RenlevoControls.PanelNC

@@ -18,16 +18,8 @@ Namespace ZENDEZO
         Friend WithEvents panelHelp As RenlevoControls.PanelNC
         Friend WithEvents menuFileCancel As System.Windows.Forms.ToolStripMenuItem
         Friend WithEvents helpButton As RenlevoControls.ButtonOrange
-        Friend WithEvents headingLine5 As RenlevoControls.HeadingLine
-        Friend WithEvents headingLine7 As RenlevoControls.HeadingLine
-        Friend WithEvents headingLine6 As RenlevoControls.HeadingLine
-        Friend WithEvents headingLine8 As RenlevoControls.HeadingLine
-        Friend WithEvents headingLine9 As RenlevoControls.HeadingLine
         Friend WithEvents panel12NcAlt2 As RenlevoControls.PanelNC
         Friend WithEvents spinGLabelLineWidth As RenlevoControls.SpinBoxNC
-        Friend WithEvents labelNc37 As RenlevoControls.LabelNC
-        Friend WithEvents labelNc39 As RenlevoControls.LabelNC
-        Friend WithEvents labelNc62 As RenlevoControls.LabelNC
         Friend WithEvents spinGLabelLineWidthI As RenlevoControls.SpinBoxNC
         Friend WithEvents checkGLabelCustomLineWidth As RenlevoControls.CheckBoxNC
         Friend WithEvents spinGLabelLineLengthI As RenlevoControls.SpinBoxNC
@@ -45,28 +37,17 @@ Namespace ZENDEZO
         ''' </summary>
         Friend WithEvents tabPage3Alt As System.Windows.Forms.TabPage
         Friend WithEvents panel13NcAlt As RenlevoControls.PanelNC
-        Friend WithEvents labelNc28 As RenlevoControls.LabelNC
-        Friend WithEvents headingUnderline3 As RenlevoControls.HeadingUnderline
-        Friend WithEvents labelNc40 As RenlevoControls.LabelNC
         Friend WithEvents spinLegendDataSymCustomSize As RenlevoControls.SpinBoxNC
         Friend WithEvents dropDownLegendDataSymSizeSource As RenlevoControls.ComboBoxNC
-        Friend WithEvents labelNc41 As RenlevoControls.LabelNC
         Friend WithEvents dropDownLegendDataSymDisplayAs As RenlevoControls.ComboBoxNC
-        Friend WithEvents labelNc68 As RenlevoControls.LabelNC
         Friend WithEvents panel25Nc As RenlevoControls.PanelNC
-        Friend WithEvents labelNc69 As RenlevoControls.LabelNC
         Friend WithEvents dropDownLegendDataSymLabelColorSource As RenlevoControls.ComboBoxNC
         Friend WithEvents legendDataSymLabelLayoutButton As RenlevoControls.ButtonNC
         Friend WithEvents legendDataSymLabelFontButton As RenlevoControls.ButtonNC
-        Friend WithEvents headingUnderline7 As RenlevoControls.HeadingUnderline
         Friend WithEvents checkLegendDataSymShow As RenlevoControls.CheckBoxNC
-        Friend WithEvents labelNc70 As RenlevoControls.LabelNC
-        Friend WithEvents labelNc32 As RenlevoControls.LabelNC
-        Friend WithEvents labelNc63 As RenlevoControls.LabelNC
         Friend WithEvents comboExZMax As RenlevoControls.ComboBoxNC
         Friend WithEvents checkExZIntsOnly As RenlevoControls.CheckBoxNC
         Friend WithEvents comboExZMin As RenlevoControls.ComboBoxNC
-        Friend WithEvents label169 As RenlevoControls.LabelNC
         Friend WithEvents panel21Nc As RenlevoControls.PanelNC
     End Class
 End Namespace

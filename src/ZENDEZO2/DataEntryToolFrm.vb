@@ -75,34 +75,18 @@ Partial Public NotInheritable Class DataEntryToolFrm
     Friend WithEvents PanelCurved_RowNavigation As PanelCurvedNC
     Friend WithEvents PanelCurved_Columns As PanelCurvedNC
     Friend WithEvents LabelNC1 As LabelNC
-    Friend WithEvents ComboBox_ALL_or_ANY As ComboBoxNC
-    Friend WithEvents ComboBox_NavigationType As ComboBoxNC
-    Friend WithEvents CheckBox_DisplayDataType As CheckBoxNC
 
-    Private _isInitialized As Boolean
 
-    Dim _currentRow As Integer
-    Dim _fieldCount As Integer
 
-    Dim _fieldIndexes As Integer()
 
-    Dim _rowLimit As Integer
 
-    Dim _columnIndexes As Integer()
 
-    Dim _fieldNames As String()
-    Dim _displayNames As String()
 
-    Dim _isDirty As Boolean
 
     Dim _pageNumber As Integer
 
-    Dim _searchMode As SearchMode
-    Dim _rowValues As Object()
 
-    Dim _suppressEvents As Boolean
 
-    Dim _isLoading As Boolean
 
     ''' <summary>
     ''' Starts as -1 cast to SearchMode rather than the enum's default of zero. It is Friend, so

@@ -6,7 +6,6 @@ Partial Public NotInheritable Class DblDendroFrm
     ''' Stays False until the form finishes setting itself up, so option events raised during setup
     ''' change no panel.
     ''' </summary>
-    Private _isInitialized As Boolean
 
 	Private Sub DendroOptionChanged(ByVal sender As Object, ByVal e As EventArgs)
 

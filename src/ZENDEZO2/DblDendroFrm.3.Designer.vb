@@ -4,20 +4,11 @@ Namespace ZENDEZO
 Partial Class DblDendroFrm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents labelNc1 As LabelNC
-    Friend WithEvents headingUnderline44 As HeadingUnderline
-    Friend WithEvents label162 As LabelNC
-    Friend WithEvents label163 As LabelNC
-    Friend WithEvents headingUnderline43 As HeadingUnderline
     Friend WithEvents checkLegendFrame As CheckBoxNC
-    Friend WithEvents panelNc107 As PanelNC
     Friend WithEvents btnLegendFrame As SplitButton
     Friend WithEvents spinLegendTransparency As SpinBoxNC
-    Friend WithEvents label157 As LabelNC
     Friend WithEvents btnLegendFill As SplitButton
     Friend WithEvents checkLegendFill As CheckBoxNC
-    Friend WithEvents panelNc109 As PanelNC
-    Friend WithEvents contextMenuStrip1 As ContextMenuStrip
     Friend WithEvents tmsItem1 As ToolStripMenuItem
     Friend WithEvents tmsItem2 As ToolStripMenuItem
     Friend WithEvents tmsItem3 As ToolStripMenuItem
@@ -33,7 +24,6 @@ Partial Class DblDendroFrm
     Friend WithEvents spinLegendShiftV As SpinBoxNC
     Friend WithEvents spinDataWidth As SpinBoxNC
     Friend WithEvents spinDataHeight As SpinBoxNC
-    Friend WithEvents contextMenuStrip2 As ContextMenuStrip
     Friend WithEvents tsmItem1 As ToolStripMenuItem
     Friend WithEvents tsmItem2 As ToolStripMenuItem
     Friend WithEvents tsmItem3 As ToolStripMenuItem

@@ -2,7 +2,6 @@ Namespace ZENDEZO
 Partial Class DblDendroFrm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents Label149 As RenlevoControls.LabelNC
     Friend WithEvents LabelNc01 As RenlevoControls.LabelNC
     Friend WithEvents TableLayoutPanel02 As TableLayoutPanel
     Friend WithEvents ButtonOrange03 As RenlevoControls.ButtonOrange
@@ -15,7 +14,6 @@ Partial Class DblDendroFrm
     Friend WithEvents HeadingLine09 As RenlevoControls.HeadingLine
     Friend WithEvents HeadingLine10 As RenlevoControls.HeadingLine
     Friend WithEvents PanelNc11 As RenlevoControls.PanelNC
-    Friend WithEvents HeadingLine13 As RenlevoControls.HeadingLine
     Friend WithEvents ButtonNc14 As RenlevoControls.ButtonNC
     Friend WithEvents ToolStripMenuItem15 As ToolStripMenuItem
     Friend WithEvents CheckBoxNc16 As RenlevoControls.CheckBoxNC
@@ -26,28 +24,19 @@ Partial Class DblDendroFrm
     Friend WithEvents ButtonNc20 As RenlevoControls.ButtonNC
     Friend WithEvents ButtonNc21 As RenlevoControls.ButtonNC
     Friend WithEvents TabPage22 As TabPage
-    Friend WithEvents PanelNc23 As RenlevoControls.PanelNC
-    Friend WithEvents PanelNc24 As RenlevoControls.PanelNC
-    Friend WithEvents SplitButton25 As RenlevoControls.SplitButton
     Friend WithEvents SpinBoxNc26 As RenlevoControls.SpinBoxNC
     Friend WithEvents SpinBoxNc28 As RenlevoControls.SpinBoxNC
-    Friend WithEvents LabelNc29 As RenlevoControls.LabelNC
-    Friend WithEvents PanelNc30 As RenlevoControls.PanelNC
     Friend WithEvents ButtonNc31 As RenlevoControls.ButtonNC
     Friend WithEvents SpinBoxNc32 As RenlevoControls.SpinBoxNC
     Friend WithEvents ComboBoxNc34 As RenlevoControls.ComboBoxNC
-    Friend WithEvents LabelNc35 As RenlevoControls.LabelNC
     Friend WithEvents ButtonNc36 As RenlevoControls.ButtonNC
     Friend WithEvents RadioButtonNc37 As RenlevoControls.RadioButtonNC
     Friend WithEvents SpinBoxNc39 As RenlevoControls.SpinBoxNC
     Friend WithEvents TextBoxNc40 As RenlevoControls.TextBoxNC
-    Friend WithEvents LabelNc41 As RenlevoControls.LabelNC
     Friend WithEvents TextBoxNc42 As RenlevoControls.TextBoxNC
-    Friend WithEvents LabelNc43 As RenlevoControls.LabelNC
     Friend WithEvents RadioButtonNc44 As RenlevoControls.RadioButtonNC
     Friend WithEvents TextBoxNc45 As RenlevoControls.TextBoxNC
     Friend WithEvents CheckBoxNc46 As RenlevoControls.CheckBoxNC
     Friend WithEvents SpinBoxNc48 As RenlevoControls.SpinBoxNC
-    Friend WithEvents LabelNc49 As RenlevoControls.LabelNC
 End Class
 End Namespace

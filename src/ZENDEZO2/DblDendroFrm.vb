@@ -7,40 +7,21 @@ Partial Public NotInheritable Class DblDendroFrm
 	''' to whatever control the field currently holds. Assigning another control to the field
 	''' detaches those handlers from the old control and attaches them to the new one.
 	''' </summary>
-	Friend WithEvents Panel1 As RenlevoControls.PanelNC
 	''' <summary>
 	''' Until a control is assigned, a field holds Nothing and none of its handlers can run. Friend
 	''' access lets any code in the same assembly read or replace these controls, and each
 	''' replacement rewires the handlers in the same way.
 	''' </summary>
-	Friend WithEvents SplitButton1 As RenlevoControls.SplitButton
 	Friend WithEvents ComboBox1 As RenlevoControls.ComboBoxNC
 	Friend WithEvents CheckBox1 As RenlevoControls.CheckBoxNC
-	Friend WithEvents CheckBox2 As RenlevoControls.CheckBoxNC
-	Friend WithEvents CheckBox3 As RenlevoControls.CheckBoxNC
-	Friend WithEvents Panel2 As RenlevoControls.PanelNC
-	Friend WithEvents SplitButton2 As RenlevoControls.SplitButton
-	Friend WithEvents CheckBox4 As RenlevoControls.CheckBoxNC
-	Friend WithEvents Panel3 As RenlevoControls.PanelNC
-	Friend WithEvents SplitButton3 As RenlevoControls.SplitButton
-	Friend WithEvents CheckBox5 As RenlevoControls.CheckBoxNC
-	Friend WithEvents Panel4 As RenlevoControls.PanelNC
-	Friend WithEvents SplitButton4 As RenlevoControls.SplitButton
 	Friend WithEvents ComboBox2 As RenlevoControls.ComboBoxNC
 	Friend WithEvents ComboBox3 As RenlevoControls.ComboBoxNC
-	Friend WithEvents Panel5 As RenlevoControls.PanelNC
 	Friend WithEvents ComboBox4 As RenlevoControls.ComboBoxNC
 	Friend WithEvents Panel6 As RenlevoControls.PanelNC
-	Friend WithEvents Label1 As RenlevoControls.LabelNC
 	Friend WithEvents ComboBox5 As RenlevoControls.ComboBoxNC
 	Friend WithEvents ComboBox6 As RenlevoControls.ComboBoxNC
-	Friend WithEvents Label2 As RenlevoControls.LabelNC
-	Friend WithEvents Label3 As RenlevoControls.LabelNC
-	Friend WithEvents HeadingUnderline13 As RenlevoControls.HeadingUnderline
 	Friend WithEvents SpinBox1 As RenlevoControls.SpinBoxNC
 	Friend WithEvents SpinBox2 As RenlevoControls.SpinBoxNC
-	Friend WithEvents Label4 As RenlevoControls.LabelNC
-	Friend WithEvents Label5 As RenlevoControls.LabelNC
 	Friend WithEvents Label6 As RenlevoControls.LabelNC
 	Friend WithEvents ComboBox7 As RenlevoControls.ComboBoxNC
 	Friend WithEvents ComboBox8 As RenlevoControls.ComboBoxNC
@@ -51,9 +32,7 @@ Partial Public NotInheritable Class DblDendroFrm
 	Friend WithEvents ComboBox10 As RenlevoControls.ComboBoxNC
 	Friend WithEvents Label9 As RenlevoControls.LabelNC
 	Friend WithEvents Panel7 As RenlevoControls.PanelNC
-	Friend WithEvents Button1 As RenlevoControls.ButtonNC
 	Friend WithEvents Label10 As RenlevoControls.LabelNC
-	Friend WithEvents Panel8 As RenlevoControls.PanelNC
 	Friend WithEvents Button2 As RenlevoControls.ButtonNC
 	Friend WithEvents CheckBox7 As RenlevoControls.CheckBoxNC
 	Friend WithEvents ComboBox11 As RenlevoControls.ComboBoxNC
@@ -63,7 +42,6 @@ Partial Public NotInheritable Class DblDendroFrm
 	Friend WithEvents Label12 As RenlevoControls.LabelNC
 	Friend WithEvents ComboBox14 As RenlevoControls.ComboBoxNC
 	Friend WithEvents Label13 As RenlevoControls.LabelNC
-	Friend WithEvents Label14 As RenlevoControls.LabelNC
 	Friend WithEvents Label15 As RenlevoControls.LabelNC
 	Friend WithEvents Panel9 As RenlevoControls.PanelNC
 	Friend WithEvents Panel10 As RenlevoControls.PanelNC

@@ -2,52 +2,23 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class DemingRegPlotFrm
 	Inherits System.Windows.Forms.Form
 
-	Friend WithEvents labelNc22 As RenlevoControls.LabelNC
-	Friend WithEvents labelNc24 As RenlevoControls.LabelNC
-	Friend WithEvents labelNc27 As RenlevoControls.LabelNC
-	Friend WithEvents labelNc25 As RenlevoControls.LabelNC
-	Friend WithEvents headingUnderline6 As RenlevoControls.HeadingUnderline
 	Friend WithEvents checkExXIntsOnly As RenlevoControls.CheckBoxNC
 	Friend WithEvents checkExYIntsOnly As RenlevoControls.CheckBoxNC
-	Friend WithEvents labelNc32 As RenlevoControls.LabelNC
 	Friend WithEvents spinExNumPoints As RenlevoControls.SpinBoxNC
-	Friend WithEvents labelNc35 As RenlevoControls.LabelNC
 	Friend WithEvents comboExXMax As RenlevoControls.ComboBoxNC
-	Friend WithEvents labelNc36 As RenlevoControls.LabelNC
 	Friend WithEvents comboExXMin As RenlevoControls.ComboBoxNC
-	Friend WithEvents labelNc52 As RenlevoControls.LabelNC
 	Friend WithEvents comboExYMax As RenlevoControls.ComboBoxNC
-	Friend WithEvents labelNc60 As RenlevoControls.LabelNC
 	Friend WithEvents comboExYMin As RenlevoControls.ComboBoxNC
-	Friend WithEvents panelNc24 As RenlevoControls.PanelNC
-	Friend WithEvents headingUnderline9 As RenlevoControls.HeadingUnderline
 	Friend WithEvents btnExNewData As RenlevoControls.ButtonNC
-	Friend WithEvents panelNc67 As RenlevoControls.PanelNC
-	Friend WithEvents headingUnderline10 As RenlevoControls.HeadingUnderline
 	Friend WithEvents checkBackgroundFrame As RenlevoControls.CheckBoxNC
-	Friend WithEvents panelNc68 As RenlevoControls.PanelNC
 	Friend WithEvents btnBackgroundFrame As RenlevoControls.SplitButton
-	Friend WithEvents panelNc70 As RenlevoControls.PanelNC
-	Friend WithEvents headingUnderline30 As RenlevoControls.HeadingUnderline
 	Friend WithEvents checkBackgroundFill As RenlevoControls.CheckBoxNC
-	Friend WithEvents panelNc80 As RenlevoControls.PanelNC
-	Friend WithEvents labelNc33 As RenlevoControls.LabelNC
 	Friend WithEvents checkInteriorFill As RenlevoControls.CheckBoxNC
-	Friend WithEvents panelNc71 As RenlevoControls.PanelNC
-	Friend WithEvents splitContainer3 As System.Windows.Forms.SplitContainer
-	Friend WithEvents panelBlueBorder4 As RenlevoControls.PanelBlueBorder
-	Friend WithEvents panelNc104 As RenlevoControls.PanelNC
-	Friend WithEvents picBox As RenlevoControls.PictureBoxNC
 	Friend WithEvents panelPicBox As RenlevoControls.PanelNC
 	Friend WithEvents checkExActualSize As RenlevoControls.CheckBoxNC
 	Friend WithEvents panelCurvedExHide As RenlevoControls.PanelCurvedNC
 	Friend WithEvents btnExHide As RenlevoControls.ButtonNC
-	Friend WithEvents panelNc108 As RenlevoControls.PanelNC
-	Friend WithEvents panelBlueBorder6 As RenlevoControls.PanelBlueBorder
-	Friend WithEvents panelNc105 As RenlevoControls.PanelNC
 	Friend WithEvents threadWorker As System.ComponentModel.BackgroundWorker
 	Friend WithEvents btnDetach As RenlevoControls.ButtonNC
-	Friend WithEvents labelNc61 As RenlevoControls.LabelNC
-	Friend WithEvents dropDownShowLegend As RenlevoControls.ComboBoxNC
 End Class
 End Namespace

@@ -12,7 +12,6 @@ Partial Class ForestPlotFrm
     Friend WithEvents BtnNumberMajorTicksY As RenlevoControls.ButtonNC
     Friend WithEvents BtnExtendYAxis As RenlevoControls.ButtonNC
     Friend WithEvents BtnExtendXAxis As RenlevoControls.ButtonNC
-    Friend WithEvents PanelNc4 As RenlevoControls.PanelNC
     Friend WithEvents HeadingUnderline2 As RenlevoControls.HeadingUnderline
     Friend WithEvents LabelNc13 As RenlevoControls.LabelNC
     Friend WithEvents LabelNc15 As RenlevoControls.LabelNC
@@ -22,7 +21,6 @@ Partial Class ForestPlotFrm
     Friend WithEvents HeadingUnderline18 As RenlevoControls.HeadingUnderline
     Friend WithEvents LabelNc17 As RenlevoControls.LabelNC
     Friend WithEvents ComboScaleY As RenlevoControls.ComboBoxNC
-    Friend WithEvents PanelNc29 As RenlevoControls.PanelNC
     Friend WithEvents Label47 As RenlevoControls.LabelNC
     Friend WithEvents ComboLogBaseY As RenlevoControls.ComboBoxNC
     Friend WithEvents ComboLogFormatY As RenlevoControls.ComboBoxNC

@@ -46,7 +46,6 @@ Partial Public NotInheritable Class ForestPlotFrm
 	Friend WithEvents radioOrientHort As RenlevoControls.RadioButtonNC
 	Friend WithEvents radioOrientVert As RenlevoControls.RadioButtonNC
 	Friend WithEvents panelNc152 As RenlevoControls.PanelNC
-	Friend WithEvents headingUnderline24 As RenlevoControls.HeadingUnderline
 	Friend WithEvents panelNc145 As RenlevoControls.PanelNC
 	Friend WithEvents headingUnderline23 As RenlevoControls.HeadingUnderline
 	Friend WithEvents panelNc187 As RenlevoControls.PanelNC
@@ -58,7 +57,6 @@ Partial Public NotInheritable Class ForestPlotFrm
 	Friend WithEvents checkSymbol As RenlevoControls.CheckBoxNC
 	Friend WithEvents btnBarSymbol As RenlevoControls.ButtonNC
 	Friend WithEvents headingUnderline40 As RenlevoControls.HeadingUnderline
-	Friend WithEvents panelNc192 As RenlevoControls.PanelNC
 
 #End Region
 

@@ -29,7 +29,6 @@ Partial Class ForestPlotFrm
     Friend WithEvents panelNc68 As RenlevoControls.PanelNC
     Friend WithEvents btnBackgroundFrame As RenlevoControls.SplitButton
     Friend WithEvents panelNc70 As RenlevoControls.PanelNC
-    Friend WithEvents headingUnderline30 As RenlevoControls.HeadingUnderline
     Friend WithEvents checkBackgroundFill As RenlevoControls.CheckBoxNC
     Friend WithEvents panelNc80 As RenlevoControls.PanelNC
     Friend WithEvents labelNc33 As RenlevoControls.LabelNC

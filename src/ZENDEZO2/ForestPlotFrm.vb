@@ -8,7 +8,6 @@ Partial Public NotInheritable Class ForestPlotFrm
     ''' assigning a new control to a field detaches handlers from the old one and attaches them to
     ''' the new.
     ''' </summary>
-    Friend WithEvents btnLegend2Shift As RenlevoControls.ButtonNC
     Friend WithEvents comboLegend2 As RenlevoControls.ComboBoxNC
     Friend WithEvents btnLegend2Font As RenlevoControls.ButtonNC
     Friend WithEvents checkLegendShowTitle As RenlevoControls.CheckBoxNC

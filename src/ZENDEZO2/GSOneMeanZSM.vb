@@ -1,7 +1,6 @@
 Namespace ZENDEZO
 
     Partial Public NotInheritable Class GSOneMeanZSM
-        Private ConfidenceLevel As Double
 
         '----------------------------------------------------------------------------------------------
         ' TenToMissing will convert the marker value, positive or negative, to -1.7E+308.

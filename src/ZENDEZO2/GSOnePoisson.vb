@@ -1,7 +1,6 @@
 Namespace ZENDEZO
 Partial Public NotInheritable Class GSOnePoisson
 
-    Private _missingValue As Double
 
     Function TenToMissing(ByRef ZValue As Double) As Double
         ' Either sign of the sentinel maps to the -1.7E+308 missing marker.

@@ -4,7 +4,6 @@ Option Explicit On
 Namespace ZENDEZO
 Partial Public NotInheritable Class GSOnePropNI
 	
-	Private _missingValue As Double
 	
 	
 	Public Function TenToMissing(ByRef ZValue As Double) As Double

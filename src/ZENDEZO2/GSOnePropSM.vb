@@ -3,7 +3,6 @@ Option Explicit On
 Namespace ZENDEZO
 Partial Public NotInheritable Class GSOnePropSM
 
-    Dim _missingValue As Double
 
     Function TenToMissing(ByRef ZValue As Double) As Double
         ' Either sign of the stored sentinel counts as missing.

@@ -3,7 +3,6 @@ Option Explicit On
 Namespace ZENDEZO
     Partial Public NotInheritable Class GSOneSurv
 
-        Private _missingValue As Double
 
         Public Function TenToMissing(ByRef ZValue As Double) As Double
             ' Either sign of the stored limit counts as missing.

@@ -7,7 +7,6 @@ Namespace ZENDEZO
 
     Partial Public NotInheritable Class GSTwoMeansTSM
 
-        Dim SentinelValue As Double
 
         Function TenToMissing(ByRef ZValue As Double) As Double
             ' Either sign of the sentinel counts as a match.

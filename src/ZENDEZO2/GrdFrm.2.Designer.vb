@@ -20,7 +20,6 @@ Partial NotInheritable Class GrdFrm
     Friend WithEvents fileExportOtherItem As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents Menu_Edit_Undo As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents editRedoItem As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents _MnuEdit_1 As System.Windows.Forms.ToolStripSeparator
     Public WithEvents Menu_Edit_Cut As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents Menu_Edit_Copy As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents Menu_Edit_Paste As System.Windows.Forms.ToolStripMenuItem
@@ -28,34 +27,24 @@ Partial NotInheritable Class GrdFrm
     Public WithEvents Menu_Edit_Clear As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents Menu_Edit_Find As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents Menu_Edit_Replace As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents _MnuEdit_14 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents editContextMenu As System.Windows.Forms.ContextMenuStrip
     Public WithEvents Context_Edit_Undo As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents contextEditRedoItem As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
     Public WithEvents Context_Edit_Cut As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents Context_Edit_Copy As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents Context_Edit_Paste As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents Context_Edit_PasteRotated As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
     Public WithEvents Context_Edit_Clear As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
     Public WithEvents Context_Edit_Find As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents Context_Edit_Replace As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
-    Public WithEvents Context_Edit_VarInfo As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Context_Edit_Font As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Context_Edit_RowsCols As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents Context_Edit_ResizeRC_Defaults As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents Context_Edit_ResizeRC_DataTitles As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents Context_Edit_ResizeRC_Data As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents formulaTextBox As System.Windows.Forms.RichTextBox
     Friend WithEvents fpsSplit As RenlevoControls.SplitContainerNC
     Friend WithEvents viEditContextMenu As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents viContextEditItem As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents Context_EditVI_Undo As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents viContextRedoItem As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
     Public WithEvents Context_EditVI_Cut As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents Context_EditVI_Copy As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents Context_EditVI_Paste As System.Windows.Forms.ToolStripMenuItem

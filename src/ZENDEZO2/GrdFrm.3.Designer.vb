@@ -2,19 +2,7 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class GrdFrm
       Inherits System.Windows.Forms.Form
 
-   Public WithEvents Menu_Window_OutputSaved3 As System.Windows.Forms.ToolStripMenuItem
-   Public WithEvents Menu_Window_OutputSaved4 As System.Windows.Forms.ToolStripMenuItem
-   Public WithEvents Menu_Window_OutputSaved5 As System.Windows.Forms.ToolStripMenuItem
    Friend WithEvents windowSeparator54 As System.Windows.Forms.ToolStripSeparator
-   Public WithEvents Menu_Window_Favorites As System.Windows.Forms.ToolStripMenuItem
-   Public WithEvents Menu_Window_Recent As System.Windows.Forms.ToolStripMenuItem
-   Public WithEvents Menu_Window_Separator As System.Windows.Forms.ToolStripSeparator
-   Public WithEvents Menu_Window_Last1 As System.Windows.Forms.ToolStripMenuItem
-   Public WithEvents Menu_Window_Last2 As System.Windows.Forms.ToolStripMenuItem
-   Public WithEvents Menu_Window_Last3 As System.Windows.Forms.ToolStripMenuItem
-   Public WithEvents Menu_Window_Last4 As System.Windows.Forms.ToolStripMenuItem
-   Public WithEvents Menu_Window_Last5 As System.Windows.Forms.ToolStripMenuItem
-   Public WithEvents Menu_Window_Last6 As System.Windows.Forms.ToolStripMenuItem
    Friend WithEvents helpButton As RenlevoControls.ButtonOrange
    Friend WithEvents newButton As RenlevoControls.ButtonOrange
    Friend WithEvents panel224 As RenlevoControls.PanelNC
@@ -36,11 +24,8 @@ Partial Public NotInheritable Class GrdFrm
    Friend WithEvents editButtonsCoverPanel As RenlevoControls.PanelNC
    Friend WithEvents fillButton As RenlevoControls.ButtonOrange
    Friend WithEvents sortButton As RenlevoControls.ButtonOrange
-   Public WithEvents FavoritesButton As RenlevoControls.DropDownButtonOrange
-   Public WithEvents RecentButton As RenlevoControls.DropDownButtonOrange
    Friend WithEvents outputButton As RenlevoControls.ButtonOrange
    Friend WithEvents outputGalleryButton As RenlevoControls.ButtonOrange
-   Public WithEvents CurrentButton As RenlevoControls.DropDownButtonOrange
    Friend WithEvents editBarCurvedPanel As RenlevoControls.PanelCurvedNC
    Friend WithEvents panel5 As RenlevoControls.PanelNC
    Friend WithEvents panel10 As RenlevoControls.PanelNC
@@ -58,6 +43,5 @@ Partial Public NotInheritable Class GrdFrm
    Friend WithEvents viewBottomBarItem As System.Windows.Forms.ToolStripMenuItem
    Friend WithEvents viewSeparator56 As System.Windows.Forms.ToolStripSeparator
    Private WithEvents viewZoomMenu As System.Windows.Forms.ToolStripMenuItem
-   Private WithEvents viewZoom40Item As System.Windows.Forms.ToolStripMenuItem
 End Class
 End Namespace

@@ -27,8 +27,6 @@ Partial Public NotInheritable Class GrdFrm
     ''' These are Public rather than Friend, so they can be reached from outside this assembly.
     ''' Narrowing the access would break any such caller.
     ''' </summary>
-    Public WithEvents Menu_Help_DemoVideo As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Menu_Help_FeaturesVideo As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _separator50 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents _helpVideosItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _helpVideosDataWindowItem As System.Windows.Forms.ToolStripMenuItem
@@ -67,7 +65,6 @@ Partial Public NotInheritable Class GrdFrm
     ''' never runs concurrently with other UI events, and a long tick freezes the window.
     ''' </summary>
     Friend WithEvents _autoSaveTimer As System.Windows.Forms.Timer
-    Public WithEvents StatusLabel_Comments As RenlevoControls.LabelNC
     Friend WithEvents _fpsDsSpread As FarPoint.Win.Spread.FpSpread
     ''' <summary>
     ''' This sheet is held separately from the spread that hosts it. If the spread's sheets are

@@ -74,7 +74,6 @@ Partial Public NotInheritable Class HistogramFrm
 	Friend WithEvents NcComboBox4 As ComboBoxNC
 	Friend WithEvents NcButton8 As ButtonNC
 	Friend WithEvents NcPanel7 As PanelNC
-	Friend WithEvents HeadingUnderline2 As HeadingUnderline
 	Friend WithEvents NcPanel8 As PanelNC
 	Friend WithEvents NcButton9 As ButtonNC
 	Friend WithEvents NcComboBox5 As ComboBoxNC

@@ -4,17 +4,13 @@ Partial Class KMPlotFrm
 
     Friend WithEvents comboBottomLabel As RenlevoControls.ComboBoxNC
     Friend WithEvents btnBottomAxisLabelFont As RenlevoControls.ButtonNC
-    Friend WithEvents panelNc11 As RenlevoControls.PanelNC
     Friend WithEvents btnRightLabelShift As RenlevoControls.ButtonNC
     Friend WithEvents comboRightLabel As RenlevoControls.ComboBoxNC
     Friend WithEvents btnRightAxisLabelFont As RenlevoControls.ButtonNC
-    Friend WithEvents panel3 As RenlevoControls.PanelNC
     Friend WithEvents btnRightAxisLine As RenlevoControls.SplitButton
     Friend WithEvents btnTopAxisLine As RenlevoControls.SplitButton
-    Friend WithEvents panelNc34 As RenlevoControls.PanelNC
     Friend WithEvents btnRightRefLabShift As RenlevoControls.ButtonNC
     Friend WithEvents btnRightRefLabFont As RenlevoControls.ButtonNC
-    Friend WithEvents panelNc35 As RenlevoControls.PanelNC
     Friend WithEvents btnTopRefLabShift As RenlevoControls.ButtonNC
     Friend WithEvents btnTopRefLabFont As RenlevoControls.ButtonNC
     Friend WithEvents btnRightMinorTick As RenlevoControls.ButtonNC
@@ -40,22 +36,5 @@ Partial Class KMPlotFrm
     Friend WithEvents tabButton11 As RenlevoControls.ButtonOrange
     Friend WithEvents tabPage11 As System.Windows.Forms.TabPage
     Friend WithEvents tabPanel11 As RenlevoControls.PanelLabelTop
-    Friend WithEvents panelBlueBorder3 As RenlevoControls.PanelBlueBorder
-    Friend WithEvents panelNc40 As RenlevoControls.PanelNC
-    Friend WithEvents headingUnderline17 As RenlevoControls.HeadingUnderline
-    Friend WithEvents labelNc29 As RenlevoControls.LabelNC
-    Friend WithEvents labelNc30 As RenlevoControls.LabelNC
-    Friend WithEvents labelNc31 As RenlevoControls.LabelNC
-    Friend WithEvents labelNc34 As RenlevoControls.LabelNC
-    Friend WithEvents panelNc10 As RenlevoControls.PanelNC
-    Friend WithEvents headingUnderline12 As RenlevoControls.HeadingUnderline
-    Friend WithEvents labelNc6 As RenlevoControls.LabelNC
-    Friend WithEvents panelNc37 As RenlevoControls.PanelNC
-    Friend WithEvents panelNc32 As RenlevoControls.PanelNC
-    Friend WithEvents panelNc31 As RenlevoControls.PanelNC
-    Friend WithEvents panelNc28 As RenlevoControls.PanelNC
-    Friend WithEvents panelNc15 As RenlevoControls.PanelNC
-    Friend WithEvents panelNc8 As RenlevoControls.PanelNC
-    Friend WithEvents panelNc39 As RenlevoControls.PanelNC
 End Class
 End Namespace

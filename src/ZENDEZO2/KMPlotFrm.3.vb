@@ -12,16 +12,10 @@ Partial Public NotInheritable Class KMPlotFrm
     ''' renaming a field can break callers outside this form.
     ''' </summary>
     Friend WithEvents textBoxLegendSeparator As RenlevoControls.TextBoxNC
-    Friend WithEvents label223 As RenlevoControls.LabelNC
     Friend WithEvents dropDownNumLegendColumns As RenlevoControls.ComboBoxNC
-    Friend WithEvents label230 As RenlevoControls.LabelNC
-    Friend WithEvents labelNc58 As RenlevoControls.LabelNC
     Friend WithEvents dropDownLegendEntryOrder As RenlevoControls.ComboBoxNC
     Friend WithEvents checkLegendNewColGroup As RenlevoControls.CheckBoxNC
-    Friend WithEvents label231 As RenlevoControls.LabelNC
-    Friend WithEvents panelNc139 As RenlevoControls.PanelNC
     Friend WithEvents checkLegendShowTitle2 As RenlevoControls.CheckBoxNC
-    Friend WithEvents panelNc101 As RenlevoControls.PanelNC
     Friend WithEvents btnLegend2Shift As RenlevoControls.ButtonNC
     Friend WithEvents comboLegend2 As RenlevoControls.ComboBoxNC
     Friend WithEvents btnLegend2Font As RenlevoControls.ButtonNC
@@ -36,7 +30,6 @@ Partial Public NotInheritable Class KMPlotFrm
     Friend WithEvents spinRLabVSpace As RenlevoControls.SpinBoxNC
     Friend WithEvents checkLegendVSpaceRefSym As RenlevoControls.CheckBoxNC
     Friend WithEvents spinLegendMargBetweenRows As RenlevoControls.SpinBoxNC
-    Friend WithEvents label174 As RenlevoControls.LabelNC
     ''' <summary>
     ''' Unlike the surrounding controls, these are plain Windows Forms CheckedListBox instances. An
     ''' item's checked state is separate from its selection, so read it through CheckedItems or
@@ -46,28 +39,21 @@ Partial Public NotInheritable Class KMPlotFrm
     Friend WithEvents listBoxLegendExtraSymbols As System.Windows.Forms.CheckedListBox
     Friend WithEvents listBoxLegendExtraLines As System.Windows.Forms.CheckedListBox
     Friend WithEvents listBoxGroupLegend As System.Windows.Forms.CheckedListBox
-    Friend WithEvents panelNc97 As RenlevoControls.PanelNC
-    Friend WithEvents label177 As RenlevoControls.LabelNC
     Friend WithEvents listBoxExtraLines As System.Windows.Forms.CheckedListBox
     Friend WithEvents listBoxExtraSymbols As System.Windows.Forms.CheckedListBox
     Friend WithEvents listBoxComment As System.Windows.Forms.CheckedListBox
-    Friend WithEvents panelNc72 As RenlevoControls.PanelNC
-    Friend WithEvents panelNc103 As RenlevoControls.PanelNC
     Friend WithEvents textBoxLegendTitleGroup As RenlevoControls.TextBoxNC
     Friend WithEvents checkLegendTitleGroup As RenlevoControls.CheckBoxNC
     Friend WithEvents btnLegendTitleLayoutGroup As RenlevoControls.ButtonNC
     Friend WithEvents btnLegendTitleFontGroup As RenlevoControls.ButtonNC
-    Friend WithEvents panelNc114 As RenlevoControls.PanelNC
     Friend WithEvents btnLegendTitleLayoutTrend As RenlevoControls.ButtonNC
     Friend WithEvents btnLegendTitleFontTrend As RenlevoControls.ButtonNC
     Friend WithEvents textBoxLegendTitleTrend As RenlevoControls.TextBoxNC
     Friend WithEvents checkLegendTitleTrend As RenlevoControls.CheckBoxNC
-    Friend WithEvents panelNc118 As RenlevoControls.PanelNC
     Friend WithEvents btnLegendTitleLayoutValue As RenlevoControls.ButtonNC
     Friend WithEvents btnLegendTitleFontValue As RenlevoControls.ButtonNC
     Friend WithEvents textBoxLegendTitleValue As RenlevoControls.TextBoxNC
     Friend WithEvents checkLegendTitleValue As RenlevoControls.CheckBoxNC
-    Friend WithEvents panelNc130 As RenlevoControls.PanelNC
     Friend WithEvents btnLegendTitleLayoutRefSym As RenlevoControls.ButtonNC
     Friend WithEvents btnLegendTitleFontRefSym As RenlevoControls.ButtonNC
 

@@ -6,35 +6,26 @@ Partial Public NotInheritable Class KMPlotFrm
 	''' clauses. Assigning a new control to one of these fields detaches those handlers from the old
 	''' control and attaches them to the new one.
 	''' </summary>
-	Friend WithEvents headingLine9 As RenlevoControls.HeadingLine
 	''' <summary>
 	''' Friend makes each control reachable from any code in the same assembly. Renaming a field
 	''' breaks those references and any Handles clause that names it.
 	''' </summary>
-	Friend WithEvents panelNc113 As RenlevoControls.PanelNC
 	Friend WithEvents btnFailureSymbolsFormat As RenlevoControls.ButtonNC
 	Friend WithEvents panelSymbols As RenlevoControls.PanelNC
-	Friend WithEvents headingUnderline16 As RenlevoControls.HeadingUnderline
 	Friend WithEvents btnMainLineFillFormat As RenlevoControls.ButtonNC
 	Friend WithEvents btnMainClLineFillFormat As RenlevoControls.ButtonNC
 	Friend WithEvents checkMainClLineFill As RenlevoControls.CheckBoxNC
-	Friend WithEvents panelNc162 As RenlevoControls.PanelNC
 	Friend WithEvents btnCensorSymbolsFormat As RenlevoControls.ButtonNC
-	Friend WithEvents labelNc68 As RenlevoControls.LabelNC
 	Friend WithEvents spinCensorSymShift As RenlevoControls.SpinBoxNC
-	Friend WithEvents labelNc69 As RenlevoControls.LabelNC
 	Friend WithEvents spinFailureSymShift As RenlevoControls.SpinBoxNC
-	Friend WithEvents panelNc22 As RenlevoControls.PanelNC
 	Friend WithEvents btnYRefValsLabelShift As RenlevoControls.ButtonNC
 	Friend WithEvents btnYRefValsLabelFont As RenlevoControls.ButtonNC
 	Friend WithEvents checkXRefValsLabel As RenlevoControls.CheckBoxNC
-	Friend WithEvents panelNc121 As RenlevoControls.PanelNC
 	Friend WithEvents btnXRefValsLabelShift As RenlevoControls.ButtonNC
 	Friend WithEvents btnXRefValsLabelFont As RenlevoControls.ButtonNC
 	Friend WithEvents checkYRefValsLabel As RenlevoControls.CheckBoxNC
 	Friend WithEvents comboXRefVals As RenlevoControls.ComboBoxNC
 	Friend WithEvents comboYRefVals As RenlevoControls.ComboBoxNC
-	Friend WithEvents panelNc124 As RenlevoControls.PanelNC
 	Friend WithEvents btnYRefValsCustomFont As RenlevoControls.ButtonNC
 	Friend WithEvents textBoxYRefValsCustomLabel As RenlevoControls.TextBoxNC
 	Friend WithEvents checkYRefValsCustomLabel As RenlevoControls.CheckBoxNC
@@ -46,7 +37,6 @@ Partial Public NotInheritable Class KMPlotFrm
 	''' </summary>
 	Friend WithEvents listBoxYRefValsGroups As System.Windows.Forms.CheckedListBox
 	Friend WithEvents btnYRefValsCustomLayout As RenlevoControls.ButtonNC
-	Friend WithEvents panelNc163 As RenlevoControls.PanelNC
 	Friend WithEvents btnXRefValsCustomLayout As RenlevoControls.ButtonNC
 	Friend WithEvents btnXRefValsCustomFont As RenlevoControls.ButtonNC
 	Friend WithEvents textBoxXRefValsCustomLabel As RenlevoControls.TextBoxNC
@@ -54,15 +44,9 @@ Partial Public NotInheritable Class KMPlotFrm
 	Friend WithEvents checkXRefValsCustomLayout As RenlevoControls.CheckBoxNC
 	Friend WithEvents checkXRefValsCustomFont As RenlevoControls.CheckBoxNC
 	Friend WithEvents listBoxXRefValsGroups As System.Windows.Forms.CheckedListBox
-	Friend WithEvents tabPage3 As System.Windows.Forms.TabPage
 	Friend WithEvents tabPage4Alt As System.Windows.Forms.TabPage
 	Friend WithEvents tabPanel3 As RenlevoControls.PanelLabelTop
-	Friend WithEvents panelNc6 As RenlevoControls.PanelNC
-	Friend WithEvents panelNc12 As RenlevoControls.PanelNC
 	Friend WithEvents spinGLabelLineWidth As RenlevoControls.SpinBoxNC
-	Friend WithEvents labelNc37 As RenlevoControls.LabelNC
-	Friend WithEvents labelNc39 As RenlevoControls.LabelNC
-	Friend WithEvents labelNc62 As RenlevoControls.LabelNC
 	Friend WithEvents spinGLabelLineWidthI As RenlevoControls.SpinBoxNC
 	Friend WithEvents checkGLabelCustomLineWidth As RenlevoControls.CheckBoxNC
 	Friend WithEvents spinGLabelLineLengthI As RenlevoControls.SpinBoxNC

@@ -2,34 +2,22 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class KMPlotFrm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents label47 As RenlevoControls.LabelNC
     Friend WithEvents dropDownLogBaseY As RenlevoControls.ComboBoxNC
     Friend WithEvents dropDownLogFormatY As RenlevoControls.ComboBoxNC
-    Friend WithEvents label51 As RenlevoControls.LabelNC
-    Friend WithEvents labelNc19 As RenlevoControls.LabelNC
-    Friend WithEvents labelNc20 As RenlevoControls.LabelNC
-    Friend WithEvents labelNc21 As RenlevoControls.LabelNC
-    Friend WithEvents panelNc43 As RenlevoControls.PanelNC
     Friend WithEvents btnNumberMinorTicksY As RenlevoControls.ButtonNC
-    Friend WithEvents headingUnderline20 As RenlevoControls.HeadingUnderline
     Friend WithEvents btnLegendOrderDown As RenlevoControls.ButtonNC
     Friend WithEvents btnLegendOrderUp As RenlevoControls.ButtonNC
-    Friend WithEvents label107 As RenlevoControls.LabelNC
     Friend WithEvents btnLegendEntryOrderDown As RenlevoControls.ButtonNC
     Friend WithEvents btnLegendEntryOrderUp As RenlevoControls.ButtonNC
     Friend WithEvents listBoxLegendEntryOrder As RenlevoControls.ListBoxNC
     Friend WithEvents btnDeleteLine As RenlevoControls.ButtonNC
     Friend WithEvents btnDeleteSymbol As RenlevoControls.ButtonNC
     Friend WithEvents btnDeleteComment As RenlevoControls.ButtonNC
-    Friend WithEvents panelNc66 As RenlevoControls.PanelNC
     Friend WithEvents btnPaintDown As RenlevoControls.ButtonNC
     Friend WithEvents btnPaintUp As RenlevoControls.ButtonNC
     Friend WithEvents listBoxDrawOrder As RenlevoControls.ListBoxNC
-    Friend WithEvents label111 As RenlevoControls.LabelNC
-    Friend WithEvents headingLine4 As RenlevoControls.HeadingLine
     Friend WithEvents btnPaintLast As RenlevoControls.ButtonNC
     Friend WithEvents btnPaintFirst As RenlevoControls.ButtonNC
-    Friend WithEvents label108 As RenlevoControls.LabelNC
     Friend WithEvents comboXAxisMax As RenlevoControls.ComboBoxNC
     Friend WithEvents comboXAxisMin As RenlevoControls.ComboBoxNC
     Friend WithEvents comboYAxisMax As RenlevoControls.ComboBoxNC
@@ -46,16 +34,8 @@ Partial Public NotInheritable Class KMPlotFrm
     Friend WithEvents comboYGrid2 As RenlevoControls.ComboBoxNC
     Friend WithEvents comboYGrid1 As RenlevoControls.ComboBoxNC
     Friend WithEvents comboXGrid1 As RenlevoControls.ComboBoxNC
-    Friend WithEvents labelNc23 As RenlevoControls.LabelNC
-    Friend WithEvents labelNc22 As RenlevoControls.LabelNC
-    Friend WithEvents labelNc24 As RenlevoControls.LabelNC
-    Friend WithEvents labelNc27 As RenlevoControls.LabelNC
-    Friend WithEvents labelNc25 As RenlevoControls.LabelNC
-    Friend WithEvents headingUnderline6 As RenlevoControls.HeadingUnderline
     Friend WithEvents checkBackgroundFrame As RenlevoControls.CheckBoxNC
     Friend WithEvents btnBackgroundFrame As RenlevoControls.SplitButton
-    Friend WithEvents panelNc70 As RenlevoControls.PanelNC
-    Friend WithEvents headingUnderline30 As RenlevoControls.HeadingUnderline
     Friend WithEvents checkBackgroundFill As RenlevoControls.CheckBoxNC
 End Class
 End Namespace

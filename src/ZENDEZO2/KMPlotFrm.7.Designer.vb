@@ -2,28 +2,20 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class KMPlotFrm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents labelNc41 As RenlevoControls.LabelNC
     Friend WithEvents panelLegendLineSym As RenlevoControls.PanelNC
-    Friend WithEvents panelNc14 As RenlevoControls.PanelNC
-    Friend WithEvents panelNc25 As RenlevoControls.PanelNC
-    Friend WithEvents headingUnderline7 As RenlevoControls.HeadingUnderline
-    Friend WithEvents headingUnderline3 As RenlevoControls.HeadingUnderline
     Friend WithEvents btnLeftRefLabFormat As RenlevoControls.ButtonNC
     Friend WithEvents btnRightRefLabFormat As RenlevoControls.ButtonNC
     Friend WithEvents btnTopRefLabFormat As RenlevoControls.ButtonNC
     Friend WithEvents btnBottomRefLabFormat As RenlevoControls.ButtonNC
     Friend WithEvents btnXRefValsLabelFormat As RenlevoControls.ButtonNC
     Friend WithEvents btnYRefValsLabelFormat As RenlevoControls.ButtonNC
-    Friend WithEvents labelNc70 As RenlevoControls.LabelNC
     Friend WithEvents dropDownLegendLineSymSizeSource As RenlevoControls.ComboBoxNC
-    Friend WithEvents panelNc26 As RenlevoControls.PanelNC
     Friend WithEvents panelAuxLine As RenlevoControls.PanelNC
     Friend WithEvents btnAuxLineFillFormat As RenlevoControls.ButtonNC
     Friend WithEvents btnAuxCLLineFillFormat As RenlevoControls.ButtonNC
     Friend WithEvents checkAuxLineFill As RenlevoControls.CheckBoxNC
     Friend WithEvents btnAuxCLLineFormat As RenlevoControls.ButtonNC
     Friend WithEvents btnAuxLineFormat As RenlevoControls.ButtonNC
-    Friend WithEvents headingUnderline23 As RenlevoControls.HeadingUnderline
     Friend WithEvents checkAuxCLLineFill As RenlevoControls.CheckBoxNC
     Friend WithEvents checkAuxLine As RenlevoControls.CheckBoxNC
     Friend WithEvents checkAuxCLLine As RenlevoControls.CheckBoxNC
@@ -31,7 +23,6 @@ Partial Public NotInheritable Class KMPlotFrm
     Friend WithEvents panelMainCL As RenlevoControls.PanelNC
     Friend WithEvents panelRefLineSingle As RenlevoControls.PanelNC
     Friend WithEvents btnRefLineSingle As RenlevoControls.SplitButton
-    Friend WithEvents headingUnderline9 As RenlevoControls.HeadingUnderline
     Friend WithEvents checkRefLineSingle As RenlevoControls.CheckBoxNC
     Friend WithEvents panelCensorSyms As RenlevoControls.PanelNC
     Friend WithEvents panelDataSyms As RenlevoControls.PanelNC
@@ -49,13 +40,8 @@ Partial Public NotInheritable Class KMPlotFrm
     Friend WithEvents checkMainCLLine1G As RenlevoControls.CheckBoxNC
     Friend WithEvents checkMainCLLineFill1G As RenlevoControls.CheckBoxNC
     Friend WithEvents checkMainLineFill1G As RenlevoControls.CheckBoxNC
-    Friend WithEvents headingUnderline10 As RenlevoControls.HeadingUnderline
     Friend WithEvents checkMainLine1G As RenlevoControls.CheckBoxNC
     Friend WithEvents panelSymbols1G As RenlevoControls.PanelNC
-    Friend WithEvents headingUnderline24 As RenlevoControls.HeadingUnderline
-    Friend WithEvents labelNc28 As RenlevoControls.LabelNC
     Friend WithEvents spinMainLineFillTransparency1G As RenlevoControls.SpinBoxNC
-    Friend WithEvents labelNc32 As RenlevoControls.LabelNC
-    Friend WithEvents spinMainCLLineFillTransparency1G As RenlevoControls.SpinBoxNC
 End Class
 End Namespace

@@ -3,9 +3,7 @@ Partial Class KMPlotFrm
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents checkCensorTicks As RenlevoControls.CheckBoxNC
-    Friend WithEvents tabPage6 As System.Windows.Forms.TabPage
     Friend WithEvents tabPanel6 As RenlevoControls.PanelLabelTop
-    Friend WithEvents tabPage9 As System.Windows.Forms.TabPage
     Friend WithEvents tabPanel9 As RenlevoControls.PanelLabelTop
     Friend WithEvents checkMajorTicksRight As RenlevoControls.CheckBoxNC
     Friend WithEvents checkMajorTicksLeft As RenlevoControls.CheckBoxNC
@@ -22,7 +20,6 @@ Partial Class KMPlotFrm
     Friend WithEvents checkMinorTicksBottom As RenlevoControls.CheckBoxNC
     Friend WithEvents checkMinorTicksTop As RenlevoControls.CheckBoxNC
     Friend WithEvents checkTopLabel As RenlevoControls.CheckBoxNC
-    Friend WithEvents panelNc19 As RenlevoControls.PanelNC
     Friend WithEvents btnLeftAxisLine As RenlevoControls.SplitButton
     Friend WithEvents btnBottomAxisLine As RenlevoControls.SplitButton
     Friend WithEvents btnLine2Vert As RenlevoControls.SplitButton
@@ -37,9 +34,6 @@ Partial Class KMPlotFrm
     Friend WithEvents btnXRefValsLineFmt As RenlevoControls.ButtonNC
     Friend WithEvents btnYRefValsLineFmt As RenlevoControls.ButtonNC
     Friend WithEvents btnMainClLineFormat As RenlevoControls.ButtonNC
-    Friend WithEvents headingUnderline1 As RenlevoControls.HeadingUnderline
-    Friend WithEvents panelNc27 As RenlevoControls.PanelNC
-    Friend WithEvents panelNc17 As RenlevoControls.PanelNC
     Friend WithEvents btnTopLabelShift As RenlevoControls.ButtonNC
     Friend WithEvents btnLeftLabelShift As RenlevoControls.ButtonNC
     Friend WithEvents btnTitleBottom2Shift As RenlevoControls.ButtonNC
@@ -49,12 +43,6 @@ Partial Class KMPlotFrm
     Friend WithEvents btnLeftRefLabShift As RenlevoControls.ButtonNC
     Friend WithEvents btnBottomRefLabShift As RenlevoControls.ButtonNC
     Friend WithEvents btnLegendShift As RenlevoControls.ButtonNC
-    Friend WithEvents panel1 As RenlevoControls.PanelNC
-    Friend WithEvents label150 As RenlevoControls.LabelNC
-    Friend WithEvents label149 As RenlevoControls.LabelNC
-    Friend WithEvents label14 As RenlevoControls.LabelNC
-    Friend WithEvents headingUnderline11 As RenlevoControls.HeadingUnderline
-    Friend WithEvents panelNc9 As RenlevoControls.PanelNC
     Friend WithEvents btnBottomLabelShift As RenlevoControls.ButtonNC
 End Class
 End Namespace

@@ -3,7 +3,6 @@ Partial Public NotInheritable Class KMPlotFrm
 	Inherits System.Windows.Forms.Form
 
 	'Required by the Windows Form Designer
-	Private _components As System.ComponentModel.IContainer
 
 	Private _extraTabButton As New RenlevoControls.ButtonOrange
 	Private FormType As Integer = 59

@@ -33,6 +33,5 @@ Partial Public NotInheritable Class NumberFormatFrm
     Friend WithEvents _dateMenuCopy As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _dateMenuPaste As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _dateMenuSeparator2 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents _dateMenuDelete As System.Windows.Forms.ToolStripMenuItem
 End Class
 End Namespace

@@ -15,48 +15,35 @@ Partial Public NotInheritable Class NumberFormatFrm
     ''' them to the new one. Leaving a field Nothing means its handlers never run. Being Friend,
     ''' these controls can be read or changed directly by any code in the same assembly.
     ''' </summary>
-    Friend WithEvents toolTipNC1 As ToolTipNC
-    Friend WithEvents formatCategoryLabel As LabelNC
     Friend WithEvents listboxNumCustomFormat As ListBoxNC
-    Friend WithEvents labelNC10 As LabelNC
     Friend WithEvents checkUseThousandsSep As CheckBoxNC
     Friend WithEvents listboxNumCategory As ListBoxNC
-    Friend WithEvents labelNC11 As LabelNC
     Friend WithEvents rbNegMinus As RadioButtonNC
     Friend WithEvents rbNegParenth As RadioButtonNC
     Friend WithEvents panelNegNumFormat As PanelNC
     Friend WithEvents panelDecPlaces As PanelNC
     Friend WithEvents panelCurrencySymFormat As PanelNC
     Friend WithEvents dropDownCurrencySym As ComboBoxNC
-    Friend WithEvents labelNC12 As LabelNC
     Friend WithEvents rbCurrencySymAfter As RadioButtonNC
     Friend WithEvents rbCurrencySymBefore As RadioButtonNC
     Friend WithEvents checkCurrencySymAddSpace As CheckBoxNC
     Friend WithEvents labelFormattedPos As LabelNC
     Friend WithEvents labelFormattedNeg As LabelNC
-    Friend WithEvents formatLabel As LabelNC
     Friend WithEvents labelArrowPos As LabelNC
     Friend WithEvents labelArrowNeg As LabelNC
     Friend WithEvents labelTitlePos As LabelNC
     Friend WithEvents labelSamplePos As LabelNC
     Friend WithEvents checkSpaceBeforePercent As CheckBoxNC
     Friend WithEvents checkLowerCaseE As CheckBoxNC
-    Friend WithEvents labelNC17 As LabelNC
     Friend WithEvents panelSpecialFormat As PanelNC
     Friend WithEvents panelNumCustomFormat As PanelNC
     Friend WithEvents textBoxNumCustomFormat As TextBoxNC
-    Friend WithEvents labelNC18 As LabelNC
     Friend WithEvents labelFormattedZero As LabelNC
     Friend WithEvents labelNewNumFormat As LabelNC
     Friend WithEvents labelArrowZero As LabelNC
     Friend WithEvents labelOldNumFormat As LabelNC
-    Friend WithEvents labelNC20 As LabelNC
-    Friend WithEvents panel1 As PanelNC
     Friend WithEvents btnCancel As ButtonNC
     Friend WithEvents btnOK As ButtonNC
-    Friend WithEvents headingUnderline3 As HeadingUnderline
-    Friend WithEvents headingLine2 As HeadingLine
-    Friend WithEvents panelBlueBorder1 As PanelBlueBorder
 
 #Region "Events"
 

@@ -30,7 +30,6 @@ Partial Public NotInheritable Class ParetoFrm
     Friend WithEvents LabelSixth As LabelNC
     Friend WithEvents UnderlineTenth As HeadingUnderline
     Friend WithEvents CheckBoxFirst As CheckBoxNC
-    Friend WithEvents SplitButtonFirst As SplitButton
     Friend WithEvents SpinBoxThird As SpinBoxNC
     Friend WithEvents LabelSeventh As LabelNC
     Friend WithEvents SplitButtonSecond As SplitButton

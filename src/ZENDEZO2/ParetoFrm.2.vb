@@ -49,7 +49,6 @@ Partial Public NotInheritable Class ParetoFrm
 	Friend WithEvents ParetoCheckedList02 As CheckedListBox
 	Friend WithEvents ParetoCheckedList03 As CheckedListBox
 	Friend WithEvents ParetoLabel09 As LabelNC
-	Friend WithEvents ParetoCheckedList04 As CheckedListBox
 	Friend WithEvents ParetoCheckedList05 As CheckedListBox
 	Friend WithEvents ParetoCheckedList06 As CheckedListBox
 	Friend WithEvents ParetoPanel03 As PanelNC

@@ -24,7 +24,6 @@ Partial Class ParetoFrm
     Friend WithEvents checkLine1Vert As CheckBoxNC
     Friend WithEvents checkMinorGridY As CheckBoxNC
     Friend WithEvents checkLine2Hort As CheckBoxNC
-    Friend WithEvents panelNc7 As PanelNC
     Friend WithEvents btnLeftAxisLabelFont As ButtonNC
     Friend WithEvents comboLeftLabel As ComboBoxNC
     Friend WithEvents btnTopAxisLabelFont As ButtonNC
@@ -32,7 +31,6 @@ Partial Class ParetoFrm
     Friend WithEvents checkBottomLabel As CheckBoxNC
     Friend WithEvents checkRightLabel As CheckBoxNC
     Friend WithEvents checkLeftLabel As CheckBoxNC
-    Friend WithEvents panel50 As PanelNC
     Friend WithEvents checkRightLine As CheckBoxNC
     Friend WithEvents checkLeftLine As CheckBoxNC
     Friend WithEvents btnTopMajorTick As ButtonNC
@@ -40,7 +38,6 @@ Partial Class ParetoFrm
     Friend WithEvents btnLeftMinorTick As ButtonNC
     Friend WithEvents btnLeftRefLabFont As ButtonNC
     Friend WithEvents btnBottomRefLabFont As ButtonNC
-    Friend WithEvents tabPage3 As System.Windows.Forms.TabPage
     Friend WithEvents tabPanel3 As PanelLabelTop
     Friend WithEvents tabPage6 As System.Windows.Forms.TabPage
     Friend WithEvents tabPanel6 As PanelLabelTop
@@ -57,6 +54,5 @@ Partial Class ParetoFrm
     Friend WithEvents checkMajorTicksBottom As CheckBoxNC
     Friend WithEvents checkMajorTicksTop As CheckBoxNC
     Friend WithEvents checkTopLabel As CheckBoxNC
-    Friend WithEvents panelNc19 As PanelNC
 End Class
 End Namespace

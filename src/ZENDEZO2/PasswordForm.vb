@@ -16,8 +16,6 @@ Partial Public NotInheritable Class PasswordForm
     ''' These items are Public, unlike the Friend fields, so code in other assemblies can reach
     ''' them. Narrowing them to Friend would hide them there.
     ''' </summary>
-    Public WithEvents Menu_Help_DemoVideo As ToolStripMenuItem
-    Public WithEvents Menu_Help_FeaturesVideo As ToolStripMenuItem
 
     Friend WithEvents _purchaseButton As RenlevoControls.ButtonOrange
     Friend WithEvents _labelNc3 As RenlevoControls.LabelNC
@@ -30,31 +28,18 @@ Partial Public NotInheritable Class PasswordForm
     Friend WithEvents _layoutTimer As Timer
     Friend WithEvents _panelNc222 As RenlevoControls.PanelNC
     Friend WithEvents _panelNc1 As RenlevoControls.PanelNC
-    Public WithEvents Menu_Tools As ToolStripMenuItem
-    Public WithEvents Menu_Tools_Calculators As ToolStripMenuItem
-    Public WithEvents P_072_ProbCalc As ToolStripMenuItem
     Friend WithEvents _separator71 As ToolStripSeparator
-    Public WithEvents P_138_ChiSquareESCalc As ToolStripMenuItem
-    Public WithEvents P_144_ORPropCalc As ToolStripMenuItem
-    Public WithEvents P_137_SDCalc As ToolStripMenuItem
     Friend WithEvents _survParmConvToolMenuItem As ToolStripMenuItem
-    Public WithEvents Menu_Tools_Data As ToolStripMenuItem
     Friend WithEvents _boxCoxTransformationMenu As ToolStripMenuItem
     Friend WithEvents _boxCoxSingleMenuItem As ToolStripMenuItem
     Friend WithEvents _boxCoxMultiGroupMenuItem As ToolStripMenuItem
     Friend WithEvents _boxCoxLinRegMenuItem As ToolStripMenuItem
     Friend WithEvents _separator163 As ToolStripSeparator
-    Public WithEvents P_093_DataReport As ToolStripMenuItem
-    Public WithEvents P_023_DataScreening As ToolStripMenuItem
     Friend WithEvents _grubbsTestMenuItem As ToolStripMenuItem
     Friend WithEvents _separator72 As ToolStripSeparator
-    Public WithEvents P_287_DataSim As ToolStripMenuItem
     Friend WithEvents _separator74 As ToolStripSeparator
     Friend WithEvents _toolsDataMatchingMenu As ToolStripMenuItem
-    Public WithEvents P_299_DataMatchGreedy As ToolStripMenuItem
-    Public WithEvents P_297_DataMatchOptimal As ToolStripMenuItem
     Friend WithEvents _separator157 As ToolStripSeparator
-    Public WithEvents P_298_PropensityStrat As ToolStripMenuItem
     Friend WithEvents _separator77 As ToolStripSeparator
     Friend WithEvents _descStatSumList2MenuItem As ToolStripMenuItem
     Friend WithEvents _toolsClustRandMenu As ToolStripMenuItem
@@ -62,7 +47,6 @@ Partial Public NotInheritable Class PasswordForm
     Friend WithEvents _clustProps2MenuItem As ToolStripMenuItem
     Friend WithEvents _clustRates2MenuItem As ToolStripMenuItem
     Friend WithEvents _separator76 As ToolStripSeparator
-    Public WithEvents P_184_TimeCalc_2 As ToolStripMenuItem
     Friend WithEvents _separator153 As ToolStripSeparator
     Friend WithEvents _randomSamplingMenu As ToolStripMenuItem
     Friend WithEvents _srs2MenuItem As ToolStripMenuItem
@@ -70,11 +54,6 @@ Partial Public NotInheritable Class PasswordForm
     Friend WithEvents _separator164 As ToolStripSeparator
     Friend WithEvents _srsGroup2MenuItem As ToolStripMenuItem
     Friend WithEvents _stratRsGroup2MenuItem As ToolStripMenuItem
-    Public WithEvents P_511_RandLists_3 As ToolStripMenuItem
     Friend WithEvents _separator23 As ToolStripSeparator
-    Public WithEvents P_260_DataMerge As ToolStripMenuItem
-    Public WithEvents Menu_Tools_Macros As ToolStripMenuItem
-    Public WithEvents P_200_MacroHome As ToolStripMenuItem
-    Public WithEvents Menu_Tools_Macros_Play As ToolStripMenuItem
 End Class
 End Namespace

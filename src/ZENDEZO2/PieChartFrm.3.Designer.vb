@@ -57,6 +57,5 @@ Partial NotInheritable Class PieChartFrm
     Friend WithEvents _labelNC11 As RenlevoControls.LabelNC
     Friend WithEvents _labelNC16 As RenlevoControls.LabelNC
     Friend WithEvents _headingUnderline42 As RenlevoControls.HeadingUnderline
-    Friend WithEvents _spinIntTransparency As RenlevoControls.SpinBoxNC
 End Class
 End Namespace

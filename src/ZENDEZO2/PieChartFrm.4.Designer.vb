@@ -6,18 +6,10 @@ Partial Public NotInheritable Class PieChartFrm
     Friend WithEvents tsmItem10 As ToolStripMenuItem
     Friend WithEvents tsmItem11 As ToolStripMenuItem
     Friend WithEvents spinLegendMarginLeft As RenlevoControls.SpinBoxNC
-    Friend WithEvents label167 As RenlevoControls.LabelNC
-    Friend WithEvents panel7 As RenlevoControls.PanelNC
     Friend WithEvents spinExNumGroups As RenlevoControls.SpinBoxNC
-    Friend WithEvents headingUnderline50 As RenlevoControls.HeadingUnderline
-    Friend WithEvents label169 As RenlevoControls.LabelNC
-    Friend WithEvents panel8 As RenlevoControls.PanelNC
-    Friend WithEvents headingUnderline51 As RenlevoControls.HeadingUnderline
     Friend WithEvents legendTabControl As RenlevoControls.TabControlNC
     Friend WithEvents tabPage4b As TabPage
     Friend WithEvents tabPage8b As TabPage
-    Friend WithEvents panelNC1 As RenlevoControls.PanelNC
-    Friend WithEvents panelNC111 As RenlevoControls.PanelNC
     Friend WithEvents radio5 As RenlevoControls.RadioButtonNC
     Friend WithEvents radio14 As RenlevoControls.RadioButtonNC
     Friend WithEvents radio9 As RenlevoControls.RadioButtonNC
@@ -39,19 +31,11 @@ Partial Public NotInheritable Class PieChartFrm
     Friend WithEvents radio10 As RenlevoControls.RadioButtonNC
     Friend WithEvents radio7 As RenlevoControls.RadioButtonNC
     Friend WithEvents radio6 As RenlevoControls.RadioButtonNC
-    Friend WithEvents panelNC115 As RenlevoControls.PanelNC
     Friend WithEvents spinGLabelSymbolSizeI As RenlevoControls.SpinBoxNC
     Friend WithEvents btnGLabelFontI As RenlevoControls.ButtonNC
-    Friend WithEvents panelNC120 As RenlevoControls.PanelNC
-    Friend WithEvents panelNC127 As RenlevoControls.PanelNC
-    Friend WithEvents headingUnderline25 As RenlevoControls.HeadingUnderline
-    Friend WithEvents panelNC128 As RenlevoControls.PanelNC
     Friend WithEvents textBoxRefLineY2 As RenlevoControls.TextBoxNC
-    Friend WithEvents labelNC38 As RenlevoControls.LabelNC
     Friend WithEvents textBoxRefLineX2 As RenlevoControls.TextBoxNC
-    Friend WithEvents labelNC43 As RenlevoControls.LabelNC
     Friend WithEvents textBoxRefLineY1 As RenlevoControls.TextBoxNC
-    Friend WithEvents labelNC44 As RenlevoControls.LabelNC
     Friend WithEvents textBoxRefLineX1 As RenlevoControls.TextBoxNC
     Friend WithEvents btnRefLine As RenlevoControls.SplitButton
 End Class

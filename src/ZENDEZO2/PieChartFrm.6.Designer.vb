@@ -28,7 +28,6 @@ Partial Public Class PieChartFrm
     Friend WithEvents Panel05 As RenlevoControls.PanelNC
     Friend WithEvents Button02 As RenlevoControls.ButtonNC
     Friend WithEvents HeadingUnderline03 As RenlevoControls.HeadingUnderline
-    Friend WithEvents Label11 As RenlevoControls.LabelNC
     Friend WithEvents Button03 As RenlevoControls.ButtonNC
     Friend WithEvents Button04 As RenlevoControls.ButtonNC
     Friend WithEvents Label12 As RenlevoControls.LabelNC
@@ -39,14 +38,12 @@ Partial Public Class PieChartFrm
     Friend WithEvents Button08 As RenlevoControls.ButtonNC
     Friend WithEvents Button09 As RenlevoControls.ButtonNC
     Friend WithEvents Panel06 As RenlevoControls.PanelNC
-    Friend WithEvents Button10 As RenlevoControls.ButtonNC
     Friend WithEvents Button11 As RenlevoControls.ButtonNC
     Friend WithEvents ListBox02 As RenlevoControls.ListBoxNC
     Friend WithEvents Label13 As RenlevoControls.LabelNC
     Friend WithEvents HeadingLine01 As RenlevoControls.HeadingLine
     Friend WithEvents Button12 As RenlevoControls.ButtonNC
     Friend WithEvents Button13 As RenlevoControls.ButtonNC
-    Friend WithEvents Label14 As RenlevoControls.LabelNC
     Friend WithEvents ComboBox07 As RenlevoControls.ComboBoxNC
     Friend WithEvents ComboBox08 As RenlevoControls.ComboBoxNC
     Friend WithEvents ComboBox09 As RenlevoControls.ComboBoxNC

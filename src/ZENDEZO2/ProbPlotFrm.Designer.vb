@@ -2,8 +2,6 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class ProbPlotFrm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents checkLeftLabel As RenlevoControls.CheckBoxNC
-    Friend WithEvents panel50 As RenlevoControls.PanelNC
     Friend WithEvents checkRightLine As RenlevoControls.CheckBoxNC
     Friend WithEvents checkLeftLine As RenlevoControls.CheckBoxNC
     Friend WithEvents btnTopMinorTick As RenlevoControls.ButtonNC
@@ -32,7 +30,6 @@ Partial Public NotInheritable Class ProbPlotFrm
     Friend WithEvents checkMinorTicksBottom As RenlevoControls.CheckBoxNC
     Friend WithEvents checkMinorTicksTop As RenlevoControls.CheckBoxNC
     Friend WithEvents checkTopLabel As RenlevoControls.CheckBoxNC
-    Friend WithEvents panelNc19 As RenlevoControls.PanelNC
     Friend WithEvents btnLeftAxisLine As RenlevoControls.SplitButton
     Friend WithEvents btnBottomAxisLine As RenlevoControls.SplitButton
     Friend WithEvents btnLine2Vert As RenlevoControls.SplitButton
@@ -46,9 +43,6 @@ Partial Public NotInheritable Class ProbPlotFrm
     Friend WithEvents btnLinReg As RenlevoControls.ButtonNC
     Friend WithEvents btnCli As RenlevoControls.ButtonNC
     Friend WithEvents btnResiduals As RenlevoControls.ButtonNC
-    Friend WithEvents headingUnderline1 As RenlevoControls.HeadingUnderline
-    Friend WithEvents panelNc27 As RenlevoControls.PanelNC
-    Friend WithEvents panelNc17 As RenlevoControls.PanelNC
     Friend WithEvents btnTopLabelShift As RenlevoControls.ButtonNC
     Friend WithEvents btnLeftLabelShift As RenlevoControls.ButtonNC
     Friend WithEvents btnTitleBottom2Shift As RenlevoControls.ButtonNC
@@ -56,7 +50,6 @@ Partial Public NotInheritable Class ProbPlotFrm
     Friend WithEvents btnTitleBottom1Shift As RenlevoControls.ButtonNC
     Friend WithEvents btnTitleTop2Shift As RenlevoControls.ButtonNC
     Friend WithEvents btnLeftRefLabShift As RenlevoControls.ButtonNC
-    Friend WithEvents btnBottomRefLabShift As RenlevoControls.ButtonNC
 
 End Class
 End Namespace

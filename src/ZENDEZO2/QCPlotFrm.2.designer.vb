@@ -2,9 +2,6 @@ Namespace ZENDEZO
 Partial Class QCPlotFrm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents checkBox5 As RenlevoControls.CheckBoxNC
-    Friend WithEvents comboBoxNc7 As RenlevoControls.ComboBoxNC
-    Friend WithEvents button10 As RenlevoControls.ButtonNC
     Friend WithEvents comboLegend As RenlevoControls.ComboBoxNC
     Friend WithEvents btnLegendFont As RenlevoControls.ButtonNC
     Friend WithEvents btnTitleTop1Font As RenlevoControls.ButtonNC
@@ -30,7 +27,6 @@ Partial Class QCPlotFrm
     Friend WithEvents checkLine1Vert As RenlevoControls.CheckBoxNC
     Friend WithEvents checkMinorGridY As RenlevoControls.CheckBoxNC
     Friend WithEvents checkLine2Hort As RenlevoControls.CheckBoxNC
-    Friend WithEvents panelNc7 As RenlevoControls.PanelNC
     Friend WithEvents btnLeftAxisLabelFont As RenlevoControls.ButtonNC
     Friend WithEvents comboLeftLabel As RenlevoControls.ComboBoxNC
     Friend WithEvents btnTopAxisLabelFont As RenlevoControls.ButtonNC
@@ -38,7 +34,6 @@ Partial Class QCPlotFrm
     Friend WithEvents checkBottomLabel As RenlevoControls.CheckBoxNC
     Friend WithEvents checkRightLabel As RenlevoControls.CheckBoxNC
     Friend WithEvents checkLeftLabel As RenlevoControls.CheckBoxNC
-    Friend WithEvents panel50 As RenlevoControls.PanelNC
     Friend WithEvents checkRightLine As RenlevoControls.CheckBoxNC
     Friend WithEvents checkLeftLine As RenlevoControls.CheckBoxNC
     Friend WithEvents btnTopMinorTick As RenlevoControls.ButtonNC
@@ -49,12 +44,10 @@ Partial Class QCPlotFrm
     Friend WithEvents btnBottomRefLabFont As RenlevoControls.ButtonNC
     Friend WithEvents tabPage6 As System.Windows.Forms.TabPage
     Friend WithEvents tabPanel6 As RenlevoControls.PanelLabelTop
-    Friend WithEvents tabPage9 As System.Windows.Forms.TabPage
     Friend WithEvents tabPanel9 As RenlevoControls.PanelLabelTop
     Friend WithEvents checkMajorTicksRight As RenlevoControls.CheckBoxNC
     Friend WithEvents checkMajorTicksLeft As RenlevoControls.CheckBoxNC
     Friend WithEvents checkMinorTicksRight As RenlevoControls.CheckBoxNC
     Friend WithEvents checkMinorTicksLeft As RenlevoControls.CheckBoxNC
-    Friend WithEvents checkTickLabelsRight As RenlevoControls.CheckBoxNC
 End Class
 End Namespace

@@ -56,7 +56,6 @@ Partial Class QCPlotFrm
     Friend WithEvents _spinLegendMargBetweenRows As RenlevoControls.SpinBoxNC
     Friend WithEvents _label174 As RenlevoControls.LabelNC
     Friend WithEvents _listBoxTrendLines As System.Windows.Forms.CheckedListBox
-    Friend WithEvents _listBoxLegendExtraSymbols As System.Windows.Forms.CheckedListBox
 
 End Class
 End Namespace

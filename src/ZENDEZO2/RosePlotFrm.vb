@@ -13,17 +13,6 @@ Partial Public NotInheritable Class RosePlotFrm
     ''' and setting the field to Nothing detaches them. Friend makes each control reachable from any
     ''' code in the same assembly, not only from this form.
     ''' </summary>
-    Friend WithEvents label5 As RenlevoControls.LabelNC
-    Friend WithEvents panel33 As RenlevoControls.PanelNC
-    Friend WithEvents checkBox2 As RenlevoControls.CheckBoxNC
-    Friend WithEvents checkBox3 As RenlevoControls.CheckBoxNC
-    Friend WithEvents comboBoxNc6 As RenlevoControls.ComboBoxNC
-    Friend WithEvents button1 As RenlevoControls.ButtonNC
-    Friend WithEvents panel35 As RenlevoControls.PanelNC
-    Friend WithEvents checkBox4 As RenlevoControls.CheckBoxNC
-    Friend WithEvents checkBox5 As RenlevoControls.CheckBoxNC
-    Friend WithEvents comboBoxNc7 As RenlevoControls.ComboBoxNC
-    Friend WithEvents button10 As RenlevoControls.ButtonNC
     Friend WithEvents comboLegend As RenlevoControls.ComboBoxNC
     Friend WithEvents btnLegendFont As RenlevoControls.ButtonNC
     Friend WithEvents btnTitleTop1Font As RenlevoControls.ButtonNC
@@ -54,22 +43,11 @@ Partial Public NotInheritable Class RosePlotFrm
     Friend WithEvents tabPanel5 As RenlevoControls.PanelLabelTop
     Friend WithEvents tabPage3Main As System.Windows.Forms.TabPage
     Friend WithEvents tabPanel3 As RenlevoControls.PanelLabelTop
-    Friend WithEvents panelNc33 As RenlevoControls.PanelNC
-    Friend WithEvents headingUnderline35 As RenlevoControls.HeadingUnderline
-    Friend WithEvents panelNc30 As RenlevoControls.PanelNC
-    Friend WithEvents headingUnderline34 As RenlevoControls.HeadingUnderline
-    Friend WithEvents panelNc21 As RenlevoControls.PanelNC
-    Friend WithEvents headingUnderline33 As RenlevoControls.HeadingUnderline
     Friend WithEvents btnTitleBottom2Shift As RenlevoControls.ButtonNC
     Friend WithEvents btnTitleTop1Shift As RenlevoControls.ButtonNC
     Friend WithEvents btnTitleBottom1Shift As RenlevoControls.ButtonNC
     Friend WithEvents btnTitleTop2Shift As RenlevoControls.ButtonNC
     Friend WithEvents btnLegendShift As RenlevoControls.ButtonNC
-    Friend WithEvents panel1 As RenlevoControls.PanelNC
-    Friend WithEvents label150 As RenlevoControls.LabelNC
-    Friend WithEvents label149 As RenlevoControls.LabelNC
-    Friend WithEvents label14 As RenlevoControls.LabelNC
-    Friend WithEvents headingUnderline11 As RenlevoControls.HeadingUnderline
     Friend WithEvents btnTitleRight2Shift As RenlevoControls.ButtonNC
     Friend WithEvents comboTitleRight2 As RenlevoControls.ComboBoxNC
     Friend WithEvents btnTitleRight2Font As RenlevoControls.ButtonNC

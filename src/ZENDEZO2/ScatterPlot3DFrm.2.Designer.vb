@@ -15,7 +15,6 @@ Partial Class ScatterPlot3DFrm
     Friend WithEvents tabPage4 As System.Windows.Forms.TabPage
     Friend WithEvents tabButton5 As RenlevoControls.ButtonOrange
     Friend WithEvents tabPanel4 As RenlevoControls.PanelLabelTop
-    Friend WithEvents tabPage8 As System.Windows.Forms.TabPage
     Friend WithEvents tabPanel8 As RenlevoControls.PanelLabelTop
     Friend WithEvents checkYBackMajorTicks As RenlevoControls.CheckBoxNC
     Friend WithEvents checkYFrontMajorTicks As RenlevoControls.CheckBoxNC
@@ -32,7 +31,6 @@ Partial Class ScatterPlot3DFrm
     Friend WithEvents checkXFrontMinorTicks As RenlevoControls.CheckBoxNC
     Friend WithEvents checkXBackMinorTicks As RenlevoControls.CheckBoxNC
     Friend WithEvents checkXBackLabel As RenlevoControls.CheckBoxNC
-    Friend WithEvents panelNc19 As RenlevoControls.PanelNC
     Friend WithEvents btnYFrontAxisLine As RenlevoControls.SplitButton
     Friend WithEvents btnXFrontAxisLine As RenlevoControls.SplitButton
     Friend WithEvents btnGridMinorV As RenlevoControls.SplitButton
@@ -46,15 +44,5 @@ Partial Class ScatterPlot3DFrm
     Friend WithEvents btnMedSmooth As RenlevoControls.ButtonNC
     Friend WithEvents btnLoess As RenlevoControls.ButtonNC
     Friend WithEvents btnPolyLine As RenlevoControls.ButtonNC
-    Friend WithEvents panelNc27 As RenlevoControls.PanelNC
-    Friend WithEvents panelNc17 As RenlevoControls.PanelNC
-    Friend WithEvents panelNc33 As RenlevoControls.PanelNC
-    Friend WithEvents label56 As RenlevoControls.LabelNC
-    Friend WithEvents label16 As RenlevoControls.LabelNC
-    Friend WithEvents headingUnderline35 As RenlevoControls.HeadingUnderline
-    Friend WithEvents panelNc30 As RenlevoControls.PanelNC
-    Friend WithEvents headingUnderline34 As RenlevoControls.HeadingUnderline
-    Friend WithEvents panelNc21 As RenlevoControls.PanelNC
-    Friend WithEvents headingUnderline33 As RenlevoControls.HeadingUnderline
 End Class
 End Namespace

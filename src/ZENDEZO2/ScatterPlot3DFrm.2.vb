@@ -55,7 +55,6 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
     Friend WithEvents RadioOptionNineteen As RenlevoControls.RadioButtonNC
     Friend WithEvents RadioOptionTwenty As RenlevoControls.RadioButtonNC
     Friend WithEvents RadioOptionTwentyOne As RenlevoControls.RadioButtonNC
-    Friend WithEvents PanelNc115 As RenlevoControls.PanelNC
     Friend WithEvents Button As RenlevoControls.ButtonNC
     Friend WithEvents FifthPanel As RenlevoControls.PanelNC
 End Class

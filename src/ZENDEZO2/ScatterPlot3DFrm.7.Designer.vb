@@ -3,7 +3,6 @@ Partial Class ScatterPlot3DFrm
     Inherits System.Windows.Forms.Form
 
 #Region " Control Variables "
-    Friend WithEvents _comboExZMax As RenlevoControls.ComboBoxNC
     Friend WithEvents _labelNc73 As RenlevoControls.LabelNC
     Friend WithEvents _btnDataBarsFront As RenlevoControls.ButtonNC
     Friend WithEvents _btnDataBarsBack As RenlevoControls.ButtonNC

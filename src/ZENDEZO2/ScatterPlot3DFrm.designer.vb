@@ -4,18 +4,6 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class ScatterPlot3DFrm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents comboBoxNc5 As RenlevoControls.ComboBoxNC
-    Friend WithEvents label5 As RenlevoControls.LabelNC
-    Friend WithEvents panel33 As RenlevoControls.PanelNC
-    Friend WithEvents checkBox2 As RenlevoControls.CheckBoxNC
-    Friend WithEvents checkBox3 As RenlevoControls.CheckBoxNC
-    Friend WithEvents comboBoxNc6 As RenlevoControls.ComboBoxNC
-    Friend WithEvents button1 As RenlevoControls.ButtonNC
-    Friend WithEvents panel35 As RenlevoControls.PanelNC
-    Friend WithEvents checkBox4 As RenlevoControls.CheckBoxNC
-    Friend WithEvents checkBox5 As RenlevoControls.CheckBoxNC
-    Friend WithEvents comboBoxNc7 As RenlevoControls.ComboBoxNC
-    Friend WithEvents button10 As RenlevoControls.ButtonNC
     Friend WithEvents comboLegend As RenlevoControls.ComboBoxNC
     Friend WithEvents btnLegendFont As RenlevoControls.ButtonNC
     Friend WithEvents btnTitleTop1Font As RenlevoControls.ButtonNC
@@ -46,7 +34,6 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
     Friend WithEvents checkYMeanLine As RenlevoControls.CheckBoxNC
     Friend WithEvents checkDataLinesRight As RenlevoControls.CheckBoxNC
     Friend WithEvents checkDataLinesBottom As RenlevoControls.CheckBoxNC
-    Friend WithEvents panelNc7 As RenlevoControls.PanelNC
     Friend WithEvents btnYFrontAxisLabelFont As RenlevoControls.ButtonNC
     Friend WithEvents comboYFrontLabel As RenlevoControls.ComboBoxNC
     Friend WithEvents btnXBackAxisLabelFont As RenlevoControls.ButtonNC
@@ -54,7 +41,6 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
     Friend WithEvents checkXFrontLabel As RenlevoControls.CheckBoxNC
     Friend WithEvents checkYBackLabel As RenlevoControls.CheckBoxNC
     Friend WithEvents checkYFrontLabel As RenlevoControls.CheckBoxNC
-    Friend WithEvents panel50 As RenlevoControls.PanelNC
     Friend WithEvents checkYBackLine As RenlevoControls.CheckBoxNC
     Friend WithEvents checkYFrontLine As RenlevoControls.CheckBoxNC
     Friend WithEvents btnXBackMinorTick As RenlevoControls.ButtonNC

@@ -12,7 +12,6 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 
     Friend WithEvents checkPLFill As RenlevoControls.CheckBoxNC
 
-    Friend WithEvents panelNC22 As RenlevoControls.PanelNC
 
     Friend WithEvents headingAltLinReg As RenlevoControls.HeadingUnderline
 
@@ -28,7 +27,6 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 
     Friend WithEvents spinAlphaProbEllip As RenlevoControls.SpinBoxNC
 
-    Friend WithEvents labelNC74 As RenlevoControls.LabelNC
 
     Friend WithEvents btnRobRegQ As RenlevoControls.ButtonNC
 
@@ -40,9 +38,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 
     Friend WithEvents spinPolyOrder As RenlevoControls.SpinBoxNC
 
-    Friend WithEvents labelNC68 As RenlevoControls.LabelNC
 
-    Friend WithEvents labelNC63 As RenlevoControls.LabelNC
 
     Friend WithEvents dropDownConnectionOrder As RenlevoControls.ComboBoxNC
 
@@ -62,19 +58,14 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 
     Friend WithEvents label15 As System.Windows.Forms.Label
 
-    Friend WithEvents panelNC162 As RenlevoControls.PanelNC
 
-    Friend WithEvents panelNC165 As RenlevoControls.PanelNC
 
-    Friend WithEvents panelNC164 As RenlevoControls.PanelNC
 
     Friend WithEvents label17 As System.Windows.Forms.Label
 
-    Friend WithEvents panelNC163 As RenlevoControls.PanelNC
 
     Friend WithEvents checkRemoveIntercept As RenlevoControls.CheckBoxNC
 
-    Friend WithEvents panelNC169 As RenlevoControls.PanelNC
 
     Friend WithEvents btnLinRegYXFillFmt As RenlevoControls.ButtonNC
 
@@ -96,19 +87,13 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 
     Friend WithEvents checkPolyFill As RenlevoControls.CheckBoxNC
 
-    Friend WithEvents panelNC173 As RenlevoControls.PanelNC
 
-    Friend WithEvents panelNC172 As RenlevoControls.PanelNC
 
-    Friend WithEvents panelNC171 As RenlevoControls.PanelNC
 
-    Friend WithEvents panelNC170 As RenlevoControls.PanelNC
 
-    Friend WithEvents panelNC174 As RenlevoControls.PanelNC
 
     Friend WithEvents btnConnectFill As RenlevoControls.ButtonNC
 
-    Friend WithEvents checkConnectFill As RenlevoControls.CheckBoxNC
 
 End Class
 End Namespace

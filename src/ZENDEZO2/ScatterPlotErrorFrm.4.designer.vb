@@ -3,12 +3,8 @@ Partial Class ScatterPlotErrorFrm
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents btnDetach As RenlevoControls.ButtonNC
-    Friend WithEvents labelNC61 As RenlevoControls.LabelNC
     Friend WithEvents dropDownShowLegend As RenlevoControls.ComboBoxNC
-    Friend WithEvents panelNC110 As RenlevoControls.PanelNC
     Friend WithEvents richTextBoxNotes As System.Windows.Forms.RichTextBox
-    Friend WithEvents panelNC112 As RenlevoControls.PanelNC
-    Friend WithEvents menuStrip1 As System.Windows.Forms.MenuStrip
     Private WithEvents menuFile As System.Windows.Forms.ToolStripMenuItem
     Private WithEvents menuFileNew As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents toolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
@@ -21,23 +17,10 @@ Partial Class ScatterPlotErrorFrm
     Friend WithEvents btnHelp As RenlevoControls.ButtonOrange
     Friend WithEvents btnSymbols As RenlevoControls.ButtonNC
     Friend WithEvents panelSymbols As RenlevoControls.PanelNC
-    Friend WithEvents headingUnderline31 As RenlevoControls.HeadingUnderline
-    Friend WithEvents headingLine9 As RenlevoControls.HeadingLine
-    Friend WithEvents headingLine8 As RenlevoControls.HeadingLine
-    Friend WithEvents headingLine7 As RenlevoControls.HeadingLine
-    Friend WithEvents headingLine6 As RenlevoControls.HeadingLine
-    Friend WithEvents headingLine5 As RenlevoControls.HeadingLine
-    Friend WithEvents headingLine10 As RenlevoControls.HeadingLine
     Friend WithEvents btnLeftRefLabFormat As RenlevoControls.ButtonNC
     Friend WithEvents btnRightRefLabFormat As RenlevoControls.ButtonNC
     Friend WithEvents btnTopRefLabFormat As RenlevoControls.ButtonNC
     Friend WithEvents btnBottomRefLabFormat As RenlevoControls.ButtonNC
-    Friend WithEvents labelNC62 As RenlevoControls.LabelNC
-    Friend WithEvents panelNC113 As RenlevoControls.PanelNC
-    Friend WithEvents panelNC117 As RenlevoControls.PanelNC
-    Friend WithEvents headingUnderline32 As RenlevoControls.HeadingUnderline
-    Friend WithEvents panelNC121 As RenlevoControls.PanelNC
-    Friend WithEvents headingUnderline40 As RenlevoControls.HeadingUnderline
     Friend WithEvents btnConBandLineFmt As RenlevoControls.ButtonNC
     Friend WithEvents checkConBandLine As RenlevoControls.CheckBoxNC
     Friend WithEvents btnOrthReg As RenlevoControls.ButtonNC

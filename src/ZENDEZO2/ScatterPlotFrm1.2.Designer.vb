@@ -2,7 +2,6 @@ Namespace ZENDEZO
 Partial Class ScatterPlotFrm1
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents _btnVLabelShift As RenlevoControls.ButtonNC
     Friend WithEvents _btnVLabelFont As RenlevoControls.ButtonNC
     Friend WithEvents _headingUnderline60 As RenlevoControls.HeadingUnderline
     Friend WithEvents _panel16 As RenlevoControls.PanelNC
@@ -56,6 +55,5 @@ Partial Class ScatterPlotFrm1
     Friend WithEvents _radio23 As RenlevoControls.RadioButtonNC
     Friend WithEvents _radio22 As RenlevoControls.RadioButtonNC
     Friend WithEvents _checkLegendSymbolDisplay As RenlevoControls.CheckBoxNC
-    Friend WithEvents _spinLegendSpacingAfter As RenlevoControls.SpinBoxNC
 End Class
 End Namespace

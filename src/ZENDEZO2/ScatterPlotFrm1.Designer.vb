@@ -2,12 +2,6 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class ScatterPlotFrm1
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents panelFormBack1 As RenlevoControls.PanelFormBack
-    Friend WithEvents splitContainer1 As System.Windows.Forms.SplitContainer
-    Friend WithEvents splitContainer2 As System.Windows.Forms.SplitContainer
-    Friend WithEvents panelBlueBorder1 As RenlevoControls.PanelBlueBorder
-    Friend WithEvents tabButtonsPanel As RenlevoControls.PanelNC
-    Friend WithEvents panelBlueBorder2 As RenlevoControls.PanelBlueBorder
     Friend WithEvents panelButtons As RenlevoControls.PanelNC
     Friend WithEvents btnCancel As RenlevoControls.ButtonNC
     Friend WithEvents btnOk As RenlevoControls.ButtonNC
@@ -21,7 +15,6 @@ Partial Public NotInheritable Class ScatterPlotFrm1
     Friend WithEvents tabButton3 As RenlevoControls.ButtonOrange
     Friend WithEvents tabButton1 As RenlevoControls.ButtonOrange
     Friend WithEvents tabButton2 As RenlevoControls.ButtonOrange
-    Friend WithEvents tabControl1 As System.Windows.Forms.TabControl
     Friend WithEvents tabPage1Main As System.Windows.Forms.TabPage
     Friend WithEvents tabPanel1 As RenlevoControls.PanelLabelTop
     Friend WithEvents tabPage2Main As System.Windows.Forms.TabPage
@@ -40,14 +33,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
     Friend WithEvents tabPanel10 As RenlevoControls.PanelLabelTop
     Friend WithEvents tabPage11Main As System.Windows.Forms.TabPage
     Friend WithEvents tabPanel11 As RenlevoControls.PanelLabelTop
-    Friend WithEvents panel4 As RenlevoControls.PanelNC
-    Friend WithEvents panel15 As RenlevoControls.PanelNC
-    Friend WithEvents toolTip1 As System.Windows.Forms.ToolTip
     Friend WithEvents panelSunflowers As RenlevoControls.PanelNC
-    Friend WithEvents label190 As RenlevoControls.LabelNC
-    Friend WithEvents label196 As RenlevoControls.LabelNC
-    Friend WithEvents label197 As RenlevoControls.LabelNC
-    Friend WithEvents label199 As RenlevoControls.LabelNC
     Friend WithEvents checkSunflowers As RenlevoControls.CheckBoxNC
     Friend WithEvents checkLinRegYxLine As RenlevoControls.CheckBoxNC
     Friend WithEvents checkConnect As RenlevoControls.CheckBoxNC

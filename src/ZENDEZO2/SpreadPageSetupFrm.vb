@@ -11,9 +11,6 @@ Partial Public NotInheritable Class SpreadPageSetupFrm
     ''' handlers to the new instance. Setting one to Nothing unhooks them. Replace controls by
     ''' assigning the field rather than by editing Controls alone.
     ''' </summary>
-    Friend WithEvents mainPanel As RenlevoControls.PanelNC
-    Friend WithEvents cancelButton As RenlevoControls.ButtonNC
-    Friend WithEvents okButton As RenlevoControls.ButtonNC
     Friend WithEvents labelNc18 As RenlevoControls.LabelNC
     Friend WithEvents labelNc17 As RenlevoControls.LabelNC
     Friend WithEvents labelNc15 As RenlevoControls.LabelNC
@@ -43,7 +40,6 @@ Partial Public NotInheritable Class SpreadPageSetupFrm
     Friend WithEvents headingUnderline3 As RenlevoControls.HeadingUnderline
     Friend WithEvents fitToRadioButton As RenlevoControls.RadioButtonNC
     Friend WithEvents scaleToRadioButton As RenlevoControls.RadioButtonNC
-    Friend WithEvents pictureBox1 As RenlevoControls.PictureBoxNC
     Friend WithEvents printGridlinesCheckBox As RenlevoControls.CheckBoxNC
     Friend WithEvents headingUnderline5 As RenlevoControls.HeadingUnderline
     Friend WithEvents headingUnderline4 As RenlevoControls.HeadingUnderline
@@ -101,9 +97,6 @@ Partial Public NotInheritable Class SpreadPageSetupFrm
     ''' Friend rather than Private, so code anywhere in the assembly can read or replace this print
     ''' settings object, not just this form.
     ''' </summary>
-    Friend _printInfo As FarPoint.Win.Spread.PrintInfo
-    Private _headerText As String
-    Private _footerText As String
     ''' <summary>
     ''' A Boolean field starts as False when the form is constructed. Nothing shown here sets it.
     ''' </summary>

@@ -11,15 +11,12 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 	Friend WithEvents xFrontMinorTicksCheckBox As RenlevoControls.CheckBoxNC
 	Friend WithEvents xBackMinorTicksCheckBox As RenlevoControls.CheckBoxNC
 	Friend WithEvents xBackLabelCheckBox As RenlevoControls.CheckBoxNC
-	Friend WithEvents panelNC19 As RenlevoControls.PanelNC
 	Friend WithEvents yFrontAxisLineSplitButton As RenlevoControls.SplitButton
 	Friend WithEvents xFrontAxisLineSplitButton As RenlevoControls.SplitButton
 	Friend WithEvents gridMinorVSplitButton As RenlevoControls.SplitButton
 	Friend WithEvents gridMajorVSplitButton As RenlevoControls.SplitButton
 	Friend WithEvents gridMinorHSplitButton As RenlevoControls.SplitButton
 	Friend WithEvents gridMajorHSplitButton As RenlevoControls.SplitButton
-	Friend WithEvents panelNC27 As RenlevoControls.PanelNC
-	Friend WithEvents panelNC17 As RenlevoControls.PanelNC
 	Friend WithEvents xBackLabelShiftButton As RenlevoControls.ButtonNC
 	Friend WithEvents yFrontLabelShiftButton As RenlevoControls.ButtonNC
 	Friend WithEvents titleBottom2ShiftButton As RenlevoControls.ButtonNC
@@ -29,21 +26,16 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 	Friend WithEvents yFrontRefLabShiftButton As RenlevoControls.ButtonNC
 	Friend WithEvents xFrontRefLabShiftButton As RenlevoControls.ButtonNC
 	Friend WithEvents legendShiftButton As RenlevoControls.ButtonNC
-	Friend WithEvents panelNC9 As RenlevoControls.PanelNC
 	Friend WithEvents xFrontLabelShiftButton As RenlevoControls.ButtonNC
 	Friend WithEvents xFrontLabelComboBox As RenlevoControls.ComboBoxNC
 	Friend WithEvents xFrontAxisLabelFontButton As RenlevoControls.ButtonNC
-	Friend WithEvents panelNC11 As RenlevoControls.PanelNC
 	Friend WithEvents yBackLabelShiftButton As RenlevoControls.ButtonNC
 	Friend WithEvents yBackLabelComboBox As RenlevoControls.ComboBoxNC
 	Friend WithEvents yBackAxisLabelFontButton As RenlevoControls.ButtonNC
-	Friend WithEvents panel3 As RenlevoControls.PanelNC
 	Friend WithEvents yBackAxisLineSplitButton As RenlevoControls.SplitButton
 	Friend WithEvents xBackAxisLineSplitButton As RenlevoControls.SplitButton
-	Friend WithEvents panelNC34 As RenlevoControls.PanelNC
 	Friend WithEvents yBackRefLabShiftButton As RenlevoControls.ButtonNC
 	Friend WithEvents yBackRefLabFontButton As RenlevoControls.ButtonNC
-	Friend WithEvents panelNC35 As RenlevoControls.PanelNC
 	Friend WithEvents xBackRefLabShiftButton As RenlevoControls.ButtonNC
 	Friend WithEvents xBackRefLabFontButton As RenlevoControls.ButtonNC
 	Friend WithEvents yBackMinorTickButton As RenlevoControls.ButtonNC
@@ -53,12 +45,6 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 	Friend WithEvents tabButton9 As RenlevoControls.ButtonOrange
 	Friend WithEvents tabPage14 As System.Windows.Forms.TabPage
 	Friend WithEvents tabPanel14 As RenlevoControls.PanelLabelTop
-	Friend WithEvents panelBlueBorder3 As RenlevoControls.PanelBlueBorder
-	Friend WithEvents panelNC40 As RenlevoControls.PanelNC
-	Friend WithEvents headingUnderline17 As RenlevoControls.HeadingUnderline
-	Friend WithEvents labelNC29 As RenlevoControls.LabelNC
-	Friend WithEvents labelNC30 As RenlevoControls.LabelNC
-	Friend WithEvents labelNC31 As RenlevoControls.LabelNC
 #End Region
 End Class
 End Namespace

@@ -4,7 +4,6 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 
     Friend WithEvents InputButton As RenlevoControls.ButtonNC
     Friend WithEvents ContentPanel As RenlevoControls.PanelNC
-    Friend WithEvents BlueBorderPanel As RenlevoControls.PanelBlueBorder
     Friend WithEvents SidePanel As RenlevoControls.PanelNC
     Friend WithEvents RenderWorker As System.ComponentModel.BackgroundWorker
     Friend WithEvents ExportButton As RenlevoControls.ButtonNC
@@ -23,7 +22,6 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
     Private WithEvents PrintMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents GraphPanel As RenlevoControls.PanelNC
     Friend WithEvents ToolsMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents OrangeButton As RenlevoControls.ButtonOrange
     Friend WithEvents TopHeadingLine As RenlevoControls.HeadingLine
     Friend WithEvents BottomHeadingLine As RenlevoControls.HeadingLine
     Friend WithEvents LeftHeadingLine As RenlevoControls.HeadingLine
@@ -36,7 +34,6 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
     Private WithEvents HelpMenuItem As System.Windows.Forms.ToolStripMenuItem
     Private WithEvents AboutMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SettingsMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents GridCheckBox As RenlevoControls.CheckBoxNC
     Friend WithEvents ChartControl As Nevron.Chart.WinForm.NChartControl
     Friend WithEvents XAxisLabel As RenlevoControls.LabelNC
     Friend WithEvents YAxisLabel As RenlevoControls.LabelNC

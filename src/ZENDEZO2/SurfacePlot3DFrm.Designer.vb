@@ -2,11 +2,6 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class SurfacePlot3DFrm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents checkBox4 As RenlevoControls.CheckBoxNC
-    Friend WithEvents checkBox5 As RenlevoControls.CheckBoxNC
-    Friend WithEvents comboBoxNC7 As RenlevoControls.ComboBoxNC
-    Friend WithEvents button10 As RenlevoControls.ButtonNC
-    Friend WithEvents legendComboBox As RenlevoControls.ComboBoxNC
     Friend WithEvents legendFontButton As RenlevoControls.ButtonNC
     Friend WithEvents titleTop1FontButton As RenlevoControls.ButtonNC
     Friend WithEvents legendCheckBox As RenlevoControls.CheckBoxNC
@@ -25,7 +20,6 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
     Friend WithEvents minorGridXCheckBox As RenlevoControls.CheckBoxNC
     Friend WithEvents majorGridYCheckBox As RenlevoControls.CheckBoxNC
     Friend WithEvents minorGridYCheckBox As RenlevoControls.CheckBoxNC
-    Friend WithEvents panelNC7 As RenlevoControls.PanelNC
     Friend WithEvents yFrontAxisLabelFontButton As RenlevoControls.ButtonNC
     Friend WithEvents yFrontLabelComboBox As RenlevoControls.ComboBoxNC
     Friend WithEvents xBackAxisLabelFontButton As RenlevoControls.ButtonNC
@@ -33,7 +27,6 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
     Friend WithEvents xFrontLabelCheckBox As RenlevoControls.CheckBoxNC
     Friend WithEvents yBackLabelCheckBox As RenlevoControls.CheckBoxNC
     Friend WithEvents yFrontLabelCheckBox As RenlevoControls.CheckBoxNC
-    Friend WithEvents panel50 As RenlevoControls.PanelNC
     Friend WithEvents yBackLineCheckBox As RenlevoControls.CheckBoxNC
     Friend WithEvents yFrontLineCheckBox As RenlevoControls.CheckBoxNC
     Friend WithEvents xBackMinorTickButton As RenlevoControls.ButtonNC
@@ -45,7 +38,6 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
     Friend WithEvents tabPage4 As System.Windows.Forms.TabPage
     Friend WithEvents tabButton5 As RenlevoControls.ButtonOrange
     Friend WithEvents tabPanel4 As RenlevoControls.PanelLabelTop
-    Friend WithEvents tabPage8 As System.Windows.Forms.TabPage
     Friend WithEvents tabPanel8 As RenlevoControls.PanelLabelTop
     Friend WithEvents yBackMajorTicksCheckBox As RenlevoControls.CheckBoxNC
     Friend WithEvents yFrontMajorTicksCheckBox As RenlevoControls.CheckBoxNC

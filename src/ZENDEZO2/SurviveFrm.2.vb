@@ -3,8 +3,6 @@ Partial Public NotInheritable Class SurviveFrm
 	Inherits System.Windows.Forms.Form
 	
 	' Define Global Variables
-	Private _textBoxes() As TextBox
-	Private _survivalMode As SurvFrmType
 	
 	Structure SurvFrmType
         Public HazardRate1 As Double, HazardRate2 As Double

@@ -2,22 +2,13 @@ Namespace ZENDEZO
 Partial Class SymbolFormatFrm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents panelFormBack1 As RenlevoControls.PanelFormBack
-    Friend WithEvents panelBlueBorder1 As RenlevoControls.PanelBlueBorder
-    Friend WithEvents panel1 As System.Windows.Forms.Panel
     Friend WithEvents btnCancel As System.Windows.Forms.Button
     Friend WithEvents btnOk As System.Windows.Forms.Button
     Friend WithEvents btnSym0 As RenlevoControls.SplitButton
     Friend WithEvents btnSym1 As RenlevoControls.SplitButton
     Friend WithEvents btnSym17 As RenlevoControls.SplitButton
-    Friend WithEvents label137 As System.Windows.Forms.Label
     Friend WithEvents btnSym6 As RenlevoControls.SplitButton
-    Friend WithEvents label138 As System.Windows.Forms.Label
     Friend WithEvents btnSym12 As RenlevoControls.SplitButton
-    Friend WithEvents label139 As System.Windows.Forms.Label
-    Friend WithEvents label41 As System.Windows.Forms.Label
-    Friend WithEvents label140 As System.Windows.Forms.Label
-    Friend WithEvents label45 As System.Windows.Forms.Label
     Friend WithEvents btnSym100 As RenlevoControls.SplitButton
     Friend WithEvents btnSym11 As RenlevoControls.SplitButton
     Friend WithEvents btnSym99 As RenlevoControls.SplitButton
@@ -26,24 +17,13 @@ Partial Class SymbolFormatFrm
     Friend WithEvents btnSym18 As RenlevoControls.SplitButton
     Friend WithEvents btnSym97 As RenlevoControls.SplitButton
     Friend WithEvents btnSym16 As RenlevoControls.SplitButton
-    Friend WithEvents label44 As System.Windows.Forms.Label
     Friend WithEvents btnSym5 As RenlevoControls.SplitButton
-    Friend WithEvents label123 As System.Windows.Forms.Label
     Friend WithEvents btnSym2 As RenlevoControls.SplitButton
-    Friend WithEvents label126 As System.Windows.Forms.Label
     Friend WithEvents btnSym13 As RenlevoControls.SplitButton
-    Friend WithEvents label128 As System.Windows.Forms.Label
-    Friend WithEvents label36 As System.Windows.Forms.Label
-    Friend WithEvents label129 As System.Windows.Forms.Label
-    Friend WithEvents label37 As System.Windows.Forms.Label
-    Friend WithEvents label130 As System.Windows.Forms.Label
     Friend WithEvents btnSym10 As RenlevoControls.SplitButton
-    Friend WithEvents label131 As System.Windows.Forms.Label
     Friend WithEvents btnSym8 As RenlevoControls.SplitButton
-    Friend WithEvents label132 As System.Windows.Forms.Label
     Friend WithEvents btnSym19 As RenlevoControls.SplitButton
     Friend WithEvents btnSym90 As RenlevoControls.SplitButton
-    Friend WithEvents label33 As System.Windows.Forms.Label
     Friend WithEvents btnSym96 As RenlevoControls.SplitButton
     Friend WithEvents btnSym15 As RenlevoControls.SplitButton
     Friend WithEvents btnSym91 As RenlevoControls.SplitButton

@@ -11,8 +11,6 @@ Partial Public NotInheritable Class VarSelFrm
 	Private WithEvents listBoxVars As RenlevoControls.ListBoxNC
 	Private WithEvents preview As FarPoint.Win.Spread.FpSpread
 	Private WithEvents listBoxSelectedVars As RenlevoControls.ListBoxNC
-	Private WithEvents viewMenu As System.Windows.Forms.MenuStrip
-	Private WithEvents formatMenu As System.Windows.Forms.MenuStrip
 	Private WithEvents btnDataPreviewOpen As RenlevoControls.ButtonNC
 	Private WithEvents btnDataPreviewClosed As RenlevoControls.ButtonNC
 	Private WithEvents panelDataPreviewSeparator As RenlevoControls.PanelNC
@@ -29,9 +27,7 @@ Partial Public NotInheritable Class VarSelFrm
 	Friend WithEvents menuEditSort123 As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents menuEditSortAbc As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents menuViewShowEmpty As System.Windows.Forms.ToolStripMenuItem
-	Private WithEvents menuStrip2 As System.Windows.Forms.MenuStrip
 	Friend WithEvents menuColumnsDown As System.Windows.Forms.ToolStripMenuItem
-	Private WithEvents menuStrip1 As System.Windows.Forms.MenuStrip
 	Friend WithEvents menuColumnsUp As System.Windows.Forms.ToolStripMenuItem
 End Class
 End Namespace

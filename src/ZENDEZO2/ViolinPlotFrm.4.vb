@@ -8,12 +8,10 @@ Partial Public NotInheritable Class ViolinPlotFrm
 	''' the new control and off the old one. A control added to the form without going through its
 	''' field gets no handlers.
 	''' </summary>
-	Friend WithEvents checkBoxFillTop As RenlevoControls.CheckBoxNC
 	Friend WithEvents checkCrossbarBottom As RenlevoControls.CheckBoxNC
 	Friend WithEvents checkMedianLine As RenlevoControls.CheckBoxNC
 	Friend WithEvents btnFormatOutlierSevereTop As RenlevoControls.ButtonNC
 	Friend WithEvents btnFormatOutlierMildTop As RenlevoControls.ButtonNC
-	Friend WithEvents panelNc165 As RenlevoControls.PanelNC
 	Friend WithEvents btnFormatMedianLine As RenlevoControls.ButtonNC
 	Friend WithEvents btnFormatBorderTop As RenlevoControls.ButtonNC
 	Friend WithEvents btnFormatFillTop As RenlevoControls.ButtonNC
@@ -21,20 +19,13 @@ Partial Public NotInheritable Class ViolinPlotFrm
 	Friend WithEvents btnFormatMedianSymbol As RenlevoControls.ButtonNC
 	Friend WithEvents checkBoxFillBottom As RenlevoControls.CheckBoxNC
 	Friend WithEvents checkFenceBottom As RenlevoControls.CheckBoxNC
-	Friend WithEvents panelNc124 As RenlevoControls.PanelNC
 	Friend WithEvents btnFormatWhiskerTop As RenlevoControls.ButtonNC
 	Friend WithEvents checkFenceTop As RenlevoControls.CheckBoxNC
 	Friend WithEvents checkCrossbarTop As RenlevoControls.CheckBoxNC
 	Friend WithEvents btnFormatFillBottom As RenlevoControls.ButtonNC
-	Friend WithEvents panelNc169 As RenlevoControls.PanelNC
 	Friend WithEvents btnFormatWhiskerBottom As RenlevoControls.ButtonNC
-	Friend WithEvents panelNc173 As RenlevoControls.PanelNC
 	Friend WithEvents btnFormatCrossbarBottom As RenlevoControls.ButtonNC
-	Friend WithEvents panelNc153 As RenlevoControls.PanelNC
 	Friend WithEvents btnFormatCrossbarTop As RenlevoControls.ButtonNC
-	Friend WithEvents panelNc178 As RenlevoControls.PanelNC
-	Friend WithEvents panelNc1979 As RenlevoControls.PanelNC
-	Friend WithEvents labelNc62 As RenlevoControls.LabelNC
 	Friend WithEvents spinSeverePercentile As RenlevoControls.SpinBoxNC
 	Friend WithEvents spinWhiskerPercentile As RenlevoControls.SpinBoxNC
 	Friend WithEvents spinTickLengthBottom As RenlevoControls.SpinBoxNC
@@ -47,10 +38,6 @@ Partial Public NotInheritable Class ViolinPlotFrm
 	Friend WithEvents checkOutliersSevereBottom As RenlevoControls.CheckBoxNC
 	Friend WithEvents radioWhiskerMethodPercentile As RenlevoControls.RadioButtonNC
 	Friend WithEvents radioMethodClassical As RenlevoControls.RadioButtonNC
-	Friend WithEvents labelNc69 As RenlevoControls.LabelNC
-	Friend WithEvents labelNc81 As RenlevoControls.LabelNC
-	Friend WithEvents labelNc83 As RenlevoControls.LabelNC
-	Friend WithEvents labelNc82 As RenlevoControls.LabelNC
 	Friend WithEvents checkNotched As RenlevoControls.CheckBoxNC
 	Friend WithEvents btnFormatDataOverlay As RenlevoControls.ButtonNC
 	Friend WithEvents radioWhiskerCustomBottom As RenlevoControls.RadioButtonNC
@@ -61,6 +48,5 @@ Partial Public NotInheritable Class ViolinPlotFrm
 	Friend WithEvents radioCrossbarBorderBottom As RenlevoControls.RadioButtonNC
 	Friend WithEvents radioCrossbarCustomTop As RenlevoControls.RadioButtonNC
 	Friend WithEvents radioCrossbarBorderTop As RenlevoControls.RadioButtonNC
-	Friend WithEvents labelNc74 As RenlevoControls.LabelNC
 End Class
 End Namespace

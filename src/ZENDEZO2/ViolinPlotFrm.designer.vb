@@ -2,7 +2,6 @@ Namespace ZENDEZO
 Partial Class ViolinPlotFrm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents btnBottomAxisLine As RenlevoControls.SplitButton
     Friend WithEvents btnLine2Vert As RenlevoControls.SplitButton
     Friend WithEvents btnLine1Vert As RenlevoControls.SplitButton
     Friend WithEvents btnGridMinorV As RenlevoControls.SplitButton
@@ -10,7 +9,6 @@ Partial Class ViolinPlotFrm
     Friend WithEvents btnLine2Hort As RenlevoControls.SplitButton
     Friend WithEvents btnLine1Hort As RenlevoControls.SplitButton
     Friend WithEvents btnGridMajorH As RenlevoControls.SplitButton
-    Friend WithEvents panelNc17 As RenlevoControls.PanelNC
     Friend WithEvents btnLayoutGrpLabelUpper As RenlevoControls.ButtonNC
     Friend WithEvents btnLayoutNumLabelLower As RenlevoControls.ButtonNC
     Friend WithEvents btnTitleBottom2Shift As RenlevoControls.ButtonNC
@@ -18,17 +16,12 @@ Partial Class ViolinPlotFrm
     Friend WithEvents btnTitleBottom1Shift As RenlevoControls.ButtonNC
     Friend WithEvents btnTitleTop2Shift As RenlevoControls.ButtonNC
     Friend WithEvents btnLegendShift As RenlevoControls.ButtonNC
-    Friend WithEvents panel1 As RenlevoControls.PanelNC
-    Friend WithEvents headingUnderline11 As RenlevoControls.HeadingUnderline
-    Friend WithEvents panelNc9 As RenlevoControls.PanelNC
     Friend WithEvents btnLayoutGrpLabelLower As RenlevoControls.ButtonNC
     Friend WithEvents comboBottomLabel As RenlevoControls.ComboBoxNC
     Friend WithEvents btnBottomAxisLabelFont As RenlevoControls.ButtonNC
-    Friend WithEvents panelNc11 As RenlevoControls.PanelNC
     Friend WithEvents btnLayoutNumLabelUpper As RenlevoControls.ButtonNC
     Friend WithEvents comboRightLabel As RenlevoControls.ComboBoxNC
     Friend WithEvents btnRightAxisLabelFont As RenlevoControls.ButtonNC
-    Friend WithEvents panel3 As RenlevoControls.PanelNC
     Friend WithEvents btnRightAxisLine As RenlevoControls.SplitButton
     Friend WithEvents btnTopAxisLine As RenlevoControls.SplitButton
     Friend WithEvents btnTitleRight2Shift As RenlevoControls.ButtonNC
@@ -47,12 +40,6 @@ Partial Class ViolinPlotFrm
     Friend WithEvents btnTitleLeft1Font As RenlevoControls.ButtonNC
     Friend WithEvents checkTitleLeft1 As RenlevoControls.CheckBoxNC
     Friend WithEvents checkTitleLeft2 As RenlevoControls.CheckBoxNC
-    Friend WithEvents panel12 As RenlevoControls.PanelNC
-    Friend WithEvents headingUnderline14 As RenlevoControls.HeadingUnderline
-    Friend WithEvents label146 As RenlevoControls.LabelNC
-    Friend WithEvents label151 As RenlevoControls.LabelNC
-    Friend WithEvents label160 As RenlevoControls.LabelNC
-    Friend WithEvents label161 As RenlevoControls.LabelNC
     Friend WithEvents spinBorderTop As RenlevoControls.SpinBoxNC
     Friend WithEvents spinBorderBottom As RenlevoControls.SpinBoxNC
     Friend WithEvents spinBorderRight As RenlevoControls.SpinBoxNC
