@@ -8,7 +8,6 @@ Partial Public NotInheritable Class GrdFrm
 
 'If true, Variable Info window is showing
 
-Public Property Context_Formula_Undo As ToolStripMenuItem
 
 #End Region
 

@@ -11,45 +11,6 @@ Partial Public NotInheritable Class GrdFrm
 
 #Region "Declarations"
 
-    Public Property Menu_Edit_Undo As ToolStripMenuItem
-    Public Property Menu_Edit_Cut As ToolStripMenuItem
-    Public Property Menu_Edit_Copy As ToolStripMenuItem
-    Public Property Menu_Edit_Paste As ToolStripMenuItem
-    Public Property Menu_Edit_PasteRotated As ToolStripMenuItem
-    Public Property Menu_Edit_Clear As ToolStripMenuItem
-    Public Property Menu_Edit_Find As ToolStripMenuItem
-    Public Property Menu_Edit_Replace As ToolStripMenuItem
-    Public Property Context_Edit_Undo As ToolStripMenuItem
-    Public Property Context_Edit_Cut As ToolStripMenuItem
-    Public Property Context_Edit_Copy As ToolStripMenuItem
-    Public Property Context_Edit_Paste As ToolStripMenuItem
-    Public Property Context_Edit_PasteRotated As ToolStripMenuItem
-    Public Property Context_Edit_Clear As ToolStripMenuItem
-    Public Property Context_Edit_Find As ToolStripMenuItem
-    Public Property Context_Edit_Replace As ToolStripMenuItem
-    Public Property Context_Edit_ResizeRC_Defaults As ToolStripMenuItem
-    Public Property Context_Edit_ResizeRC_DataTitles As ToolStripMenuItem
-    Public Property Context_Edit_ResizeRC_Data As ToolStripMenuItem
-    Public Property Context_EditVI_Undo As ToolStripMenuItem
-    Public Property Context_EditVI_Cut As ToolStripMenuItem
-    Public Property Context_EditVI_Copy As ToolStripMenuItem
-    Public Property Context_EditVI_Paste As ToolStripMenuItem
-    Public Property Context_EditVI_PasteRotated As ToolStripMenuItem
-    Public Property Context_EditVI_Clear As ToolStripMenuItem
-    Public Property Context_Formula_Cut As ToolStripMenuItem
-    Public Property Context_Formula_Copy As ToolStripMenuItem
-    Public Property Context_Formula_Paste As ToolStripMenuItem
-    Public Property Context_Formula_Undo As ToolStripMenuItem
-    Public Property Menu_Edit_Insert As ToolStripMenuItem
-    Public Property Menu_Edit_Delete As ToolStripMenuItem
-    Public Property Menu_Edit_ResizeRC_Defaults As ToolStripMenuItem
-    Public Property Menu_Edit_ResizeRC_DataTitles As ToolStripMenuItem
-    Public Property Menu_Edit_ResizeRC_Data As ToolStripMenuItem
-    Public Property Menu_Edit_CopyWithFilter As ToolStripMenuItem
-    Public Property Context_Edit_CopyWithFilter As ToolStripMenuItem
-    Public Property Menu_Edit_CopyAll As ToolStripMenuItem
-    Public Property Menu_Edit_CopyAllWithFilter As ToolStripMenuItem
-    Public Property Menu_Edit_ConditionalSearch As ToolStripMenuItem
 
 #End Region
 

@@ -2,7 +2,6 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class OutputFrm
     Inherits Form
 
-    Public Property textControl1 As TXTextControl.TextControl
 
     ''' <summary>
     ''' Adds a report header holding the title line and a page number field that counts from 1.

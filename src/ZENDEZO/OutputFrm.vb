@@ -24,7 +24,6 @@ Partial Public NotInheritable Class OutputFrm
 
 
 
-    Public Property textControl1 As TXTextControl.TextControl
 
     Private Sub OutputFormLoad(sender As Object, e As System.EventArgs) Handles MyBase.Load
         ' Undo is off while the document is set up, so the setup steps cannot be undone, and is

@@ -7,22 +7,6 @@ Partial Public NotInheritable Class PanelFrm
 
 #Region "Menu Declarations"
 
-    Public Property RecentButton As DropDownButtonOrange
-    Public Property FavoritesButton As DropDownButtonOrange
-    Public Property CurrentButton As DropDownButtonOrange
-    Public Property Menu_Help_ThisProc As ToolStripMenuItem
-    Public Property Menu_Help_GuideMe_Start As ToolStripMenuItem
-    Public Property Menu_Help_GuideMe_Forward As ToolStripMenuItem
-    Public Property Menu_Help_GuideMe_Backward As ToolStripMenuItem
-    Public Property Menu_Help_LoadExample As ToolStripMenuItem
-    Public Property Menu_Help_ProcWindow As ToolStripMenuItem
-    Public Property Menu_Help_PurchaseInfo As ToolStripMenuItem
-    Public Property Menu_Window_PASSHome As ToolStripMenuItem
-    Public Property Menu_Window_Output As ToolStripMenuItem
-    Public Property Menu_Window_OutputGallery As ToolStripMenuItem
-    Public Property Menu_Window_Spreadsheet As ToolStripMenuItem
-    Public Property RichTextBox_Notes As RichTextBox
-    Public Property Menu_Help_Videos_ThisProcVideo As ToolStripMenuItem
 
 #End Region
 

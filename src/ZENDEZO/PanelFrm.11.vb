@@ -9,19 +9,12 @@ Partial Public NotInheritable Class PanelFrm
 
     'Declare the controls created at runtime.
 
-    Public Property Menu_Help_ThisProc As System.Windows.Forms.ToolStripMenuItem
 
-    Public Property Menu_Help_GuideMe_Start As System.Windows.Forms.ToolStripMenuItem
 
-    Public Property Menu_Help_GuideMe_Forward As System.Windows.Forms.ToolStripMenuItem
 
-    Public Property Menu_Help_GuideMe_Backward As System.Windows.Forms.ToolStripMenuItem
 
-    Public Property Menu_Help_LoadExample As System.Windows.Forms.ToolStripMenuItem
 
-    Public Property Menu_Help_MoreHelp_QuickStart As System.Windows.Forms.ToolStripMenuItem
 
-    Public Property Menu_Help_Videos_ThisProcVideo As System.Windows.Forms.ToolStripMenuItem
 
 #End Region
 

@@ -13,7 +13,6 @@ Partial Public NotInheritable Class PanelFrm
 	Public WithEvents FavoritesList As ContextMenuStrip
 	Public WithEvents CurrentsList As ContextMenuStrip
 
-	Public Property RichTextBox_Notes As RichTextBox
 #End Region
 
 #Region "Window Open Section"
