@@ -255,6 +255,9 @@ Namespace Nevron.Chart
     ''' <summary>A rectangular part of the chart control's picture.</summary>
     Public Class NPanel
         Public Property DockMode As PanelDockMode = PanelDockMode.None
+        Public Property VisibilityMode As VisibilityMode = VisibilityMode.Auto
+        Public Property Tag As Object
+        Public ReadOnly Property ChildPanels As New NPanelCollection
         Public Property Margins As NMarginsL
         Public Property Padding As NMarginsL
         Public Property Location As NPointL
@@ -271,8 +274,6 @@ Namespace Nevron.Chart
     ''' <summary>A panel that lays out its child panels by their dock modes.</summary>
     Public Class NDockPanel
         Inherits NPanel
-
-        Public ReadOnly Property ChildPanels As New NPanelCollection
     End Class
 
     ''' <summary>A header, footer or other line of text.</summary>
@@ -347,7 +348,6 @@ Namespace Nevron.Chart
     Public Class NLegend
         Inherits NPanel
 
-        Public Property VisibilityMode As VisibilityMode = VisibilityMode.Auto
         Public Property Mode As LegendMode = LegendMode.Automatic
         Public ReadOnly Property Header As New NLegendTitle
         Public ReadOnly Property Footer As New NLegendTitle
@@ -645,6 +645,7 @@ Namespace Nevron.Chart
         Public Property Mode As SeriesLegendMode = SeriesLegendMode.Series
         Public Property Order As SeriesLegendOrder = SeriesLegendOrder.Append
         Public Property Format As String = ""
+        Public Property TextStyle As New NTextStyle
     End Class
 
     Public Class NMarkerStyle

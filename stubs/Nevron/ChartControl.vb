@@ -264,11 +264,9 @@ Namespace Nevron.Chart.WinForm
         Private Shared Iterator Function AllPanels(ByVal panels As IEnumerable(Of NPanel)) As IEnumerable(Of NPanel)
             For Each panel As NPanel In panels
                 Yield panel
-                If TypeOf panel Is NDockPanel Then
-                    For Each child As NPanel In AllPanels(DirectCast(panel, NDockPanel).ChildPanels)
-                        Yield child
-                    Next
-                End If
+                For Each child As NPanel In AllPanels(panel.ChildPanels)
+                    Yield child
+                Next
             Next
         End Function
 
@@ -363,9 +361,9 @@ Namespace Nevron.Chart.WinForm
             Next
             For Each panel As NPanel In panels
                 If panel.DockMode = PanelDockMode.Fill OrElse panel.DockMode = PanelDockMode.None Then
-                    If TypeOf panel Is NDockPanel Then
+                    If panel.ChildPanels.Count > 0 OrElse TypeOf panel Is NDockPanel Then
                         panel.ContentArea = area
-                        LayoutPanels(g, DirectCast(panel, NDockPanel).ChildPanels, area, owner)
+                        LayoutPanels(g, panel.ChildPanels, area, owner)
                     ElseIf TypeOf panel Is NChart OrElse panel.DockMode = PanelDockMode.Fill Then
                         panel.ContentArea = area
                     Else
@@ -409,6 +407,7 @@ Namespace Nevron.Chart.WinForm
 
         ''' <summary>The size a label or legend needs; a chart or dock panel needs what it is given.</summary>
         Private Function Measure(ByVal g As Graphics, ByVal panel As NPanel, ByVal room As SizeF, ByVal owner As NChartControl) As SizeF
+            If panel.VisibilityMode = VisibilityMode.Hidden Then Return SizeF.Empty
             If TypeOf panel Is NLabel Then
                 Dim label As NLabel = DirectCast(panel, NLabel)
                 Using f As Font = label.TextStyle.FontStyle.CreateFont()
@@ -437,7 +436,6 @@ Namespace Nevron.Chart.WinForm
         End Function
 
         Private Function MeasureLegend(ByVal g As Graphics, ByVal legend As NLegend, ByVal owner As NChartControl) As SizeF
-            If legend.VisibilityMode = VisibilityMode.Hidden Then Return SizeF.Empty
             Dim items As List(Of NLegendItemCellData) = LegendItems(legend, owner)
             If items.Count = 0 AndAlso legend.Header.Text = "" AndAlso legend.Footer.Text = "" Then Return SizeF.Empty
             Dim mark As Single = legend.Data.MarkSize.Width.ToPixels()
@@ -590,7 +588,7 @@ Namespace Nevron.Chart.WinForm
 #Region "Painting"
 
         Friend Sub Paint(ByVal g As Graphics, ByVal panel As NPanel, ByVal owner As NChartControl)
-            If panel.ContentArea.Width <= 0 OrElse panel.ContentArea.Height <= 0 Then Return
+            If panel.ContentArea.Width <= 0 OrElse panel.ContentArea.Height <= 0 OrElse panel.VisibilityMode = VisibilityMode.Hidden Then Return
             If TypeOf panel Is NLabel Then
                 PaintLabel(g, DirectCast(panel, NLabel))
             ElseIf TypeOf panel Is NLegend Then
@@ -621,7 +619,6 @@ Namespace Nevron.Chart.WinForm
         End Sub
 
         Private Sub PaintLegend(ByVal g As Graphics, ByVal legend As NLegend, ByVal owner As NChartControl)
-            If legend.VisibilityMode = VisibilityMode.Hidden Then Return
             Dim area As RectangleF = legend.ContentArea
             Using b As New SolidBrush(legend.FillStyle.GetColor())
                 g.FillRectangle(b, area)
