@@ -19,7 +19,7 @@ Namespace ZENDEZO
                 If _buttonOrange.Focused Then
                     Select Case keyData
                         Case Keys.Up
-                            For Each MyControl As Windows.Forms.Control In GetPanelNC1().Controls
+                            For Each MyControl As System.Windows.Forms.Control In GetPanelNC1().Controls
                                 If Not MyControl Is _buttonOrange And MyControl.Visible = True Then
                                     If TypeOf MyControl Is ButtonOrange Then
                                         If MyControl.Bottom <= _buttonOrange.Top And MyControl.Bottom >= (_buttonOrange.Top - HeadingLineFourth.Height) Then
@@ -31,7 +31,7 @@ Namespace ZENDEZO
                                 End If
                             Next MyControl
                         Case Keys.Down
-                            For Each MyControl As Windows.Forms.Control In GetPanelNC1().Controls
+                            For Each MyControl As System.Windows.Forms.Control In GetPanelNC1().Controls
                                 If Not MyControl Is _buttonOrange And MyControl.Visible = True Then
                                     If TypeOf MyControl Is ButtonOrange Then
                                         If MyControl.Top >= _buttonOrange.Bottom And MyControl.Top <= (_buttonOrange.Bottom + HeadingLineFourth.Height) Then
@@ -120,7 +120,7 @@ Namespace ZENDEZO
 
 
         Private Sub OnChartMouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-            If e.Button = Windows.Forms.MouseButtons.Left Then
+            If e.Button = System.Windows.Forms.MouseButtons.Left Then
                 UpdateOrientationControls()
             Else
                 Dim hitElement As ChartElement = ChartControl.HitTest(e.X, e.Y).ChartElement
