@@ -1,0 +1,5 @@
+Namespace RENLEVO1
+    Public Class LabelNC
+        Inherits Label
+    End Class
+End Namespace

@@ -1,0 +1,5 @@
+Namespace RENLEVO1
+    Public Class PictureBoxNC
+        Inherits PictureBox
+    End Class
+End Namespace

@@ -1,0 +1,5 @@
+Namespace RenlevoControls
+    Public Class SplitContainerNC
+        Inherits SplitContainer
+    End Class
+End Namespace

@@ -1,0 +1,5 @@
+Namespace RENLEVO1
+    Public Class TextBoxNC
+        Inherits TextBox
+    End Class
+End Namespace
