@@ -1,8 +1,9 @@
 ' The controls that the files name both under RenlevoControls and under RENLEVO1: one
-' implementation each (src/RenlevoControls/<name>.vb); the other name inherits it. The code treats
-' RenlevoControls controls as RENLEVO1 ones (casts, TypeOf, ByRef parameters), so for most of them
-' the RENLEVO1 class holds the implementation. RENLEVO1.DropDownButton is made only by
-' LineDefaultStyle3DFrm, which hands it to RenlevoControls.DropDownButton parameters.
+' implementation each, in src/RenlevoControls/<name>.vb; the other name inherits it. The code treats
+' RenlevoControls controls as RENLEVO1 ones (casts and TypeOf tests, RENLEVO1-typed ByRef
+' parameters, VarSelFrm's cast to RENLEVO1.ListBoxNC), so for these the RENLEVO1 class holds the
+' implementation. DropDownButton is the other way round: only LineDefaultStyle3DFrm makes a
+' RENLEVO1.DropDownButton, and it hands it to RenlevoControls.DropDownButton parameters.
 Namespace RenlevoControls
     Public Class PanelNC : Inherits RENLEVO1.PanelNC : End Class
     Public Class LabelNC : Inherits RENLEVO1.LabelNC : End Class
