@@ -1,4 +1,5 @@
 Namespace RENLEVO1
+    ''' <summary>A plain combo box of the dialogs.</summary>
     Public Class ComboBoxNC
         Inherits ComboBox
     End Class

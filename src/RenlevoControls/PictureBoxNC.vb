@@ -1,4 +1,5 @@
 Namespace RENLEVO1
+    ''' <summary>A plain picture box of the dialogs.</summary>
     Public Class PictureBoxNC
         Inherits PictureBox
     End Class

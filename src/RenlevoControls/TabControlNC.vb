@@ -1,4 +1,5 @@
 Namespace RENLEVO1
+    ''' <summary>A plain tab control of the dialogs.</summary>
     Public Class TabControlNC
         Inherits TabControl
     End Class
