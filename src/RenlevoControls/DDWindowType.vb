@@ -61,6 +61,7 @@ Namespace RenlevoControls
 
         ''' <summary>Builds the grid from the current settings and shows it below the owner.</summary>
         Public Sub ShowBelow(ByVal owner As Control)
+            If Visible Then Hide()
             While Controls.Count > 0
                 Controls(0).Dispose()
             End While
