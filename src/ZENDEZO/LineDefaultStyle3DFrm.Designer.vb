@@ -60,7 +60,7 @@ Partial Class LineDefaultStyle3DFrm
         Me.Radio_Defaults = New RENLEVO1.RadioButtonNC()
         Me.Radio_SingleCustom = New RENLEVO1.RadioButtonNC()
         Me.LabelNC6 = New RENLEVO1.LabelNC()
-        Me.Btn_Fill = New RENLEVO1.SplitButton()
+        Me.Btn_Fill = New RenlevoControls.SplitButton()
         Me.HeadingUnderline1 = New RENLEVO1.HeadingUnderline()
         Me.Panel_QuickLines = New RENLEVO1.PanelNC()
         Me.Btn_ResetChangeAll = New RENLEVO1.ButtonNC()
