@@ -1,7 +1,7 @@
 ' Stand-in for the shapes of Visual Basic PowerPacks (Microsoft.VisualBasic.PowerPacks: Shape,
-' SimpleShape, RectangleShape, LineShape, ShapeCollection), written from how the plot dialogs use
-' them. A shape is not a control: it keeps its bounds, colours, border and visibility, is painted
-' by the ShapeContainer that holds it, and raises the mouse events that container routes to it.
+' SimpleShape, RectangleShape, LineShape), written from how the plot dialogs use them. A shape is
+' not a control: it keeps its bounds, colours, border and visibility, and is painted by the
+' ShapeContainer that holds it. No code of the program handles a shape's events, so none are raised.
 Imports System.ComponentModel
 Imports System.Drawing.Drawing2D
 
@@ -23,14 +23,6 @@ Namespace Microsoft.VisualBasic.PowerPacks
         Private _borderStyle As DashStyle = DashStyle.Solid
         Private _borderWidth As Integer = 1
 
-        Public Event Click As EventHandler
-        Public Event DoubleClick As EventHandler
-        Public Event MouseDown As MouseEventHandler
-        Public Event MouseUp As MouseEventHandler
-        Public Event MouseMove As MouseEventHandler
-        Public Event MouseEnter As EventHandler
-        Public Event MouseLeave As EventHandler
-
         Protected Sub New()
         End Sub
 
@@ -39,9 +31,6 @@ Namespace Microsoft.VisualBasic.PowerPacks
         End Sub
 
         Public Property Name As String = ""
-        Public Property Tag As Object
-        Public Property Enabled As Boolean = True
-        Public Property Cursor As Cursor = Cursors.Default
 
         ''' <summary>The container that paints this shape; setting it moves the shape there.</summary>
         Public Property Parent As ShapeContainer
@@ -61,7 +50,7 @@ Namespace Microsoft.VisualBasic.PowerPacks
             End Get
             Set(value As Boolean)
                 _visible = value
-                Invalidate()
+                Repaint()
             End Set
         End Property
 
@@ -71,7 +60,7 @@ Namespace Microsoft.VisualBasic.PowerPacks
             End Get
             Set(value As Color)
                 _borderColor = value
-                Invalidate()
+                Repaint()
             End Set
         End Property
 
@@ -81,7 +70,7 @@ Namespace Microsoft.VisualBasic.PowerPacks
             End Get
             Set(value As DashStyle)
                 _borderStyle = value
-                Invalidate()
+                Repaint()
             End Set
         End Property
 
@@ -91,40 +80,13 @@ Namespace Microsoft.VisualBasic.PowerPacks
             End Get
             Set(value As Integer)
                 _borderWidth = Math.Max(1, value)
-                Invalidate()
+                Repaint()
             End Set
         End Property
 
-        Public Sub Show()
-            Visible = True
-        End Sub
-
-        Public Sub Hide()
-            Visible = False
-        End Sub
-
-        Public Sub Invalidate()
+        ''' <summary>Has the container paint again after a change.</summary>
+        Protected Sub Repaint()
             If _parent IsNot Nothing Then _parent.Invalidate()
-        End Sub
-
-        Public Sub Refresh()
-            If _parent IsNot Nothing Then _parent.Refresh()
-        End Sub
-
-        ''' <summary>Moves the shape to the front of its container's painting order.</summary>
-        Public Sub BringToFront()
-            If _parent Is Nothing Then Return
-            Dim owner As ShapeContainer = _parent
-            owner.Shapes.Remove(Me)
-            owner.Shapes.Add(Me)
-        End Sub
-
-        ''' <summary>Moves the shape to the back of its container's painting order.</summary>
-        Public Sub SendToBack()
-            If _parent Is Nothing Then Return
-            Dim owner As ShapeContainer = _parent
-            owner.Shapes.Remove(Me)
-            owner.Shapes.Insert(0, Me)
         End Sub
 
         Friend Sub SetParent(value As ShapeContainer)
@@ -137,37 +99,6 @@ Namespace Microsoft.VisualBasic.PowerPacks
 
         ''' <summary>Paints the shape on its container's surface.</summary>
         Friend MustOverride Sub DrawShape(g As Graphics)
-
-        ''' <summary>True when the point, in container coordinates, lies on the shape.</summary>
-        Friend MustOverride Function HitTest(p As Point) As Boolean
-
-        Friend Sub RaiseClick(e As EventArgs)
-            RaiseEvent Click(Me, e)
-        End Sub
-
-        Friend Sub RaiseDoubleClick(e As EventArgs)
-            RaiseEvent DoubleClick(Me, e)
-        End Sub
-
-        Friend Sub RaiseMouseDown(e As MouseEventArgs)
-            RaiseEvent MouseDown(Me, e)
-        End Sub
-
-        Friend Sub RaiseMouseUp(e As MouseEventArgs)
-            RaiseEvent MouseUp(Me, e)
-        End Sub
-
-        Friend Sub RaiseMouseMove(e As MouseEventArgs)
-            RaiseEvent MouseMove(Me, e)
-        End Sub
-
-        Friend Sub RaiseMouseEnter(e As EventArgs)
-            RaiseEvent MouseEnter(Me, e)
-        End Sub
-
-        Friend Sub RaiseMouseLeave(e As EventArgs)
-            RaiseEvent MouseLeave(Me, e)
-        End Sub
 
         Protected Overrides Sub Dispose(disposing As Boolean)
             If disposing AndAlso _parent IsNot Nothing Then _parent.Shapes.Remove(Me)
@@ -190,26 +121,13 @@ Namespace Microsoft.VisualBasic.PowerPacks
             MyBase.New(parent)
         End Sub
 
-        Protected Sub New(left As Integer, top As Integer, width As Integer, height As Integer)
-            _bounds = New Rectangle(left, top, width, height)
-        End Sub
-
-        Public Property Bounds As Rectangle
-            Get
-                Return _bounds
-            End Get
-            Set(value As Rectangle)
-                _bounds = value
-                Invalidate()
-            End Set
-        End Property
-
         Public Property Location As Point
             Get
                 Return _bounds.Location
             End Get
             Set(value As Point)
-                Bounds = New Rectangle(value, _bounds.Size)
+                _bounds.Location = value
+                Repaint()
             End Set
         End Property
 
@@ -218,7 +136,8 @@ Namespace Microsoft.VisualBasic.PowerPacks
                 Return _bounds.Size
             End Get
             Set(value As Size)
-                Bounds = New Rectangle(_bounds.Location, value)
+                _bounds.Size = value
+                Repaint()
             End Set
         End Property
 
@@ -264,7 +183,7 @@ Namespace Microsoft.VisualBasic.PowerPacks
             End Get
             Set(value As Color)
                 _backColor = value
-                Invalidate()
+                Repaint()
             End Set
         End Property
 
@@ -274,13 +193,15 @@ Namespace Microsoft.VisualBasic.PowerPacks
             End Get
             Set(value As BackStyle)
                 _backStyle = value
-                Invalidate()
+                Repaint()
             End Set
         End Property
 
-        Friend Overrides Function HitTest(p As Point) As Boolean
-            Return _bounds.Contains(p)
-        End Function
+        Friend ReadOnly Property Bounds As Rectangle
+            Get
+                Return _bounds
+            End Get
+        End Property
     End Class
 
     ''' <summary>A rectangle painted by a ShapeContainer.</summary>
@@ -292,10 +213,6 @@ Namespace Microsoft.VisualBasic.PowerPacks
 
         Public Sub New(parent As ShapeContainer)
             MyBase.New(parent)
-        End Sub
-
-        Public Sub New(left As Integer, top As Integer, width As Integer, height As Integer)
-            MyBase.New(left, top, width, height)
         End Sub
 
         Friend Overrides Sub DrawShape(g As Graphics)
@@ -326,37 +243,13 @@ Namespace Microsoft.VisualBasic.PowerPacks
             MyBase.New(parent)
         End Sub
 
-        Public Sub New(x1 As Integer, y1 As Integer, x2 As Integer, y2 As Integer)
-            _start = New Point(x1, y1)
-            _end = New Point(x2, y2)
-        End Sub
-
-        Public Property StartPoint As Point
-            Get
-                Return _start
-            End Get
-            Set(value As Point)
-                _start = value
-                Invalidate()
-            End Set
-        End Property
-
-        Public Property EndPoint As Point
-            Get
-                Return _end
-            End Get
-            Set(value As Point)
-                _end = value
-                Invalidate()
-            End Set
-        End Property
-
         Public Property X1 As Integer
             Get
                 Return _start.X
             End Get
             Set(value As Integer)
-                StartPoint = New Point(value, _start.Y)
+                _start.X = value
+                Repaint()
             End Set
         End Property
 
@@ -365,7 +258,8 @@ Namespace Microsoft.VisualBasic.PowerPacks
                 Return _start.Y
             End Get
             Set(value As Integer)
-                StartPoint = New Point(_start.X, value)
+                _start.Y = value
+                Repaint()
             End Set
         End Property
 
@@ -374,7 +268,8 @@ Namespace Microsoft.VisualBasic.PowerPacks
                 Return _end.X
             End Get
             Set(value As Integer)
-                EndPoint = New Point(value, _end.Y)
+                _end.X = value
+                Repaint()
             End Set
         End Property
 
@@ -383,7 +278,8 @@ Namespace Microsoft.VisualBasic.PowerPacks
                 Return _end.Y
             End Get
             Set(value As Integer)
-                EndPoint = New Point(_end.X, value)
+                _end.Y = value
+                Repaint()
             End Set
         End Property
 
@@ -392,16 +288,6 @@ Namespace Microsoft.VisualBasic.PowerPacks
                 g.DrawLine(p, _start, _end)
             End Using
         End Sub
-
-        ''' <summary>A point hits the line when it lies within a few pixels of the segment.</summary>
-        Friend Overrides Function HitTest(p As Point) As Boolean
-            Dim dx As Double = _end.X - _start.X, dy As Double = _end.Y - _start.Y
-            Dim len2 As Double = dx * dx + dy * dy
-            Dim t As Double = If(len2 = 0, 0, ((p.X - _start.X) * dx + (p.Y - _start.Y) * dy) / len2)
-            t = Math.Max(0, Math.Min(1, t))
-            Dim ex As Double = _start.X + t * dx - p.X, ey As Double = _start.Y + t * dy - p.Y
-            Return Math.Sqrt(ex * ex + ey * ey) <= Math.Max(3, BorderWidth / 2 + 1)
-        End Function
     End Class
 
 End Namespace

@@ -20,50 +20,16 @@ Namespace Extreme.Mathematics
 
     ''' <summary>A fixed-length vector of values.</summary>
     Public Class Vector(Of T)
-        Implements IEnumerable(Of T)
 
         Private ReadOnly _values As T()
 
-        Public Sub New(values As T())
+        Friend Sub New(values As T())
             _values = If(values Is Nothing, New T() {}, CType(values.Clone(), T()))
         End Sub
-
-        Public ReadOnly Property Length As Integer
-            Get
-                Return _values.Length
-            End Get
-        End Property
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _values.Length
-            End Get
-        End Property
-
-        Default Public Property Item(index As Integer) As T
-            Get
-                Return _values(index)
-            End Get
-            Set(value As T)
-                _values(index) = value
-            End Set
-        End Property
 
         ''' <summary>A copy of the values as an array.</summary>
         Public Function ToArray() As T()
             Return CType(_values.Clone(), T())
-        End Function
-
-        Public Function GetEnumerator() As IEnumerator(Of T) Implements IEnumerable(Of T).GetEnumerator
-            Return CType(_values, IEnumerable(Of T)).GetEnumerator()
-        End Function
-
-        Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return _values.GetEnumerator()
-        End Function
-
-        Public Overrides Function ToString() As String
-            Return "[" & String.Join(", ", _values) & "]"
         End Function
 
     End Class

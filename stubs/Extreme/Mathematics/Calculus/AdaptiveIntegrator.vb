@@ -9,7 +9,7 @@ Namespace Extreme.Mathematics.Calculus
     Public Class AdaptiveIntegrator
 
         ''' <summary>Relative accuracy that the integration aims for.</summary>
-        Public Property RelativeTolerance As Double = 0.0000000001
+        Private Const RelativeTolerance As Double = 0.0000000001
 
         ''' <summary>The integral of integrand from lowerBound to upperBound.</summary>
         Public Function Integrate(integrand As Func(Of Double, Double), lowerBound As Double, upperBound As Double) As Double

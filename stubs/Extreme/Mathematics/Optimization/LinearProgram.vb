@@ -48,7 +48,7 @@ Namespace Extreme.Mathematics.Optimization
         End Function
 
         Private Function Add(name As String, cost As Double, lowerBound As Double, upperBound As Double, kind As VariableKind) As LinearProgramVariable
-            Dim v As New LinearProgramVariable(_variables.Count, name, cost, lowerBound, upperBound, kind)
+            Dim v As New LinearProgramVariable(name, cost, lowerBound, upperBound, kind)
             _variables.Add(v)
             Return v
         End Function
@@ -60,7 +60,7 @@ Namespace Extreme.Mathematics.Optimization
         Public Function AddLinearConstraint(name As String, coefficients As Vector(Of Double), constraintType As ConstraintType,
                                             rightHandSide As Double) As LinearConstraint
             If coefficients Is Nothing Then Throw New ArgumentNullException(NameOf(coefficients))
-            Dim c As New LinearConstraint(_constraints.Count, name, coefficients.ToArray(), constraintType, rightHandSide)
+            Dim c As New LinearConstraint(name, coefficients.ToArray(), constraintType, rightHandSide)
             _constraints.Add(c)
             Return c
         End Function
@@ -79,7 +79,7 @@ Namespace Extreme.Mathematics.Optimization
 
         ''' <summary>
         ''' Solves the program and returns the values of the variables in the order they were added.
-        ''' Without a solution (Status other than Converged) the values are NaN.
+        ''' When no solution was found (see Status) the values are NaN.
         ''' </summary>
         Public Function Solve() As Vector(Of Double)
             Dim n As Integer = _variables.Count
@@ -107,17 +107,10 @@ Namespace Extreme.Mathematics.Optimization
             For j As Integer = 0 To n - 1
                 _solution(j) = If(hasSolution, found.X(j), Double.NaN)
                 If hasSolution AndAlso _variables(j).Kind <> VariableKind.Continuous Then _solution(j) = Math.Round(_solution(j))
-                _variables(j).Value = _solution(j)
             Next
             For i As Integer = 0 To _constraints.Count - 1
                 ' The solvers minimise sense * objective, so their duals are turned back with sense.
                 _duals(i) = If(hasSolution, sense * found.Duals(i), Double.NaN)
-                _constraints(i).DualValue = _duals(i)
-                Dim lhs As Double = 0
-                For j As Integer = 0 To Math.Min(n, _constraints(i).Coefficients.Length) - 1
-                    lhs += _constraints(i).Coefficients(j) * _solution(j)
-                Next
-                _constraints(i).Value = lhs
             Next
             _OptimalValue = If(hasSolution, ObjectiveAt(_solution), Double.NaN)
             Return Vector.Create(_solution)

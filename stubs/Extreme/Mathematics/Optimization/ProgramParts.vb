@@ -22,21 +22,21 @@ Namespace Extreme.Mathematics.Optimization
     End Enum
 
     ''' <summary>
-    ''' How a solve ended. The procedures keep it as an integer: 1 and 3 share the success text,
-    ''' 2, 4 and 5 each have their own, and any other value has a last text.
+    ''' How a solve ended. The procedures keep it as an integer and give 1, 2, 4 and 5 a text each
+    ''' (the transportation and assignment procedures give 3 the text of 1); any other value,
+    ''' such as NoResult or Failed, has a last text.
     ''' </summary>
     Public Enum AlgorithmStatus
         NoResult = 0
         Converged = 1
         IterationLimitExceeded = 2
-        Optimal = 3
         Infeasible = 4
         Unbounded = 5
         Failed = 6
     End Enum
 
     ''' <summary>The kind of values a decision variable may take.</summary>
-    Public Enum VariableKind
+    Friend Enum VariableKind
         Continuous = 0
         [Integer] = 1
         Binary = 2
@@ -45,8 +45,7 @@ Namespace Extreme.Mathematics.Optimization
     ''' <summary>A decision variable of a linear, integer or quadratic program.</summary>
     Public Class LinearProgramVariable
 
-        Friend Sub New(index As Integer, name As String, cost As Double, lowerBound As Double, upperBound As Double, kind As VariableKind)
-            Me.Index = index
+        Friend Sub New(name As String, cost As Double, lowerBound As Double, upperBound As Double, kind As VariableKind)
             Me.Name = name
             Me.Cost = cost
             Me.LowerBound = lowerBound
@@ -54,39 +53,29 @@ Namespace Extreme.Mathematics.Optimization
             Me.Kind = kind
         End Sub
 
-        ''' <summary>Position of the variable in the program and in the solution vector.</summary>
-        Public ReadOnly Property Index As Integer
-        Public ReadOnly Property Name As String
+        Friend ReadOnly Property Name As String
         ''' <summary>Coefficient of the variable in the linear part of the objective.</summary>
-        Public Property Cost As Double
-        Public Property LowerBound As Double
-        Public Property UpperBound As Double
-        Public ReadOnly Property Kind As VariableKind
-        ''' <summary>Value of the variable in the last solution.</summary>
-        Public Property Value As Double
+        Friend ReadOnly Property Cost As Double
+        Friend ReadOnly Property LowerBound As Double
+        Friend ReadOnly Property UpperBound As Double
+        Friend ReadOnly Property Kind As VariableKind
 
     End Class
 
     ''' <summary>A linear constraint: coefficients times the variables, a relation, a right-hand side.</summary>
     Public Class LinearConstraint
 
-        Friend Sub New(index As Integer, name As String, coefficients As Double(), type As ConstraintType, rightHandSide As Double)
-            Me.Index = index
+        Friend Sub New(name As String, coefficients As Double(), type As ConstraintType, rightHandSide As Double)
             Me.Name = name
             Me.Coefficients = coefficients
             Me.ConstraintType = type
             Me.RightHandSide = rightHandSide
         End Sub
 
-        Public ReadOnly Property Index As Integer
-        Public ReadOnly Property Name As String
+        Friend ReadOnly Property Name As String
         Friend ReadOnly Property Coefficients As Double()
-        Public ReadOnly Property ConstraintType As ConstraintType
-        Public ReadOnly Property RightHandSide As Double
-        ''' <summary>Value of the left-hand side at the last solution.</summary>
-        Public Property Value As Double
-        ''' <summary>Rate at which the optimal objective changes with the right-hand side.</summary>
-        Public Property DualValue As Double
+        Friend ReadOnly Property ConstraintType As ConstraintType
+        Friend ReadOnly Property RightHandSide As Double
 
     End Class
 
