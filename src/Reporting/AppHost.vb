@@ -1,8 +1,8 @@
 Namespace Reporting
     ''' <summary>
-    ''' The program's registry of its windows. Forms hands out the one instance of each form the way
-    ''' My.Forms does: created on first use, and created again after it was disposed. The data window
-    ''' is the one the code set through SetGrdForm, else the default GrdFrm.
+    ''' The program's registry of its windows. Forms hands out the one instance of each form the
+    ''' way My.Forms does: created on first use, and created again after it was disposed. The data
+    ''' window is the one the code set through SetGrdForm, else the default GrdFrm.
     ''' </summary>
     Friend NotInheritable Class AppHost
 
@@ -442,7 +442,8 @@ Namespace Reporting
                 End Get
             End Property
 
-            ' Procedure windows that a.6.Global reaches by procedure number; PanelFrm.9 names the same ones.
+            ' Procedure windows that a.6.Global reaches by procedure number; PanelFrm.9 names the
+            ' same ones.
             Public Function GetPanel139() As ZENDEZO.SurviveFrm
                 Return My.Forms.SurviveFrm
             End Function
@@ -455,8 +456,8 @@ Namespace Reporting
                 Return My.Forms.OddsRatioFrm
             End Function
 
-            ' Forms the callers name otherwise: the sort dialog, the data type and format dialog, the find
-            ' and replace window that GrdFrm keeps on top, and the procedure window.
+            ' Forms the callers name otherwise: the sort dialog, the data type and format dialog,
+            ' the find and replace window that GrdFrm keeps on top, and the procedure window.
             Public ReadOnly Property SortSheetDlg() As ZENDEZO.SpreadSortFrm
                 Get
                     Return My.Forms.SpreadSortFrm
@@ -481,8 +482,8 @@ Namespace Reporting
                 Return My.Forms.PanelFrm
             End Function
 
-            ' Forms that the first commit does not hold, under the names their callers give; the plot dialogs
-            ' close the display window under several names when they close.
+            ' Forms that the first commit does not hold, under the names their callers give; the
+            ' plot dialogs close the display window (MetaDisplayFrm) under several names.
             Public Function GetInformationForm() As ZENDEZO.InformationFrm
                 Return My.Forms.InformationFrm
             End Function

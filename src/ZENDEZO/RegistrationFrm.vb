@@ -2,9 +2,9 @@ Namespace ZENDEZO
 ''' <summary>
 ''' The registration window of the licence check: Startup and ComplianceUpdater open it with
 ''' ShowRegistration while the licence is not an active trial or not registered, and PanelFrm opens
-''' it with ShowPurchase after telling why. It is not in the first commit; this is its plainest form,
-''' written from those callers: a modal dialog over the window that asked for it. It takes no key and
-''' changes no licence state.
+''' it with ShowPurchase after telling why. It is not in the first commit; this is its plainest
+''' form, written from those callers: a modal dialog over the window that asked for it. It takes no
+''' key and changes no licence state.
 ''' </summary>
 Partial Public NotInheritable Class RegistrationFrm
     Inherits System.Windows.Forms.Form
