@@ -274,6 +274,82 @@ Namespace Reporting
                 Return My.Forms.NoteFrm
             End Function
 
+            Public Function GetBAPlotForm() As ZENDEZO.BAPlotFrm
+                Return My.Forms.BAPlotFrm
+            End Function
+
+            Public Function GetBarChart3DForm() As ZENDEZO.BarChart3DFrm
+                Return My.Forms.BarChart3DFrm
+            End Function
+
+            Public Function GetBarChartForm() As ZENDEZO.BarChartFrm
+                Return My.Forms.BarChartFrm
+            End Function
+
+            Public Function GetBoxPlotForm() As ZENDEZO.BoxPlotFrm
+                Return My.Forms.BoxPlotFrm
+            End Function
+
+            Public Function GetCFPlotForm() As ZENDEZO.CFPlotFrm
+                Return My.Forms.CFPlotFrm
+            End Function
+
+            Public Function GetContourPlotForm() As ZENDEZO.ContourPlotFrm
+                Return My.Forms.ContourPlotFrm
+            End Function
+
+            Public Function GetDemingRegPlotForm() As ZENDEZO.DemingRegPlotFrm
+                Return My.Forms.DemingRegPlotFrm
+            End Function
+
+            Public Function GetDendroForm() As ZENDEZO.DendroFrm
+                Return My.Forms.DendroFrm
+            End Function
+
+            Public Function GetHistogramForm() As ZENDEZO.HistogramFrm
+                Return My.Forms.HistogramFrm
+            End Function
+
+            Public Function GetMosaicPlotForm() As ZENDEZO.MosaicPlotFrm
+                Return My.Forms.MosaicPlotFrm
+            End Function
+
+            Public Function GetParetoForm() As ZENDEZO.ParetoFrm
+                Return My.Forms.ParetoFrm
+            End Function
+
+            Public Function GetPieChartForm() As ZENDEZO.PieChartFrm
+                Return My.Forms.PieChartFrm
+            End Function
+
+            Public Function GetProbPlotForm() As ZENDEZO.ProbPlotFrm
+                Return My.Forms.ProbPlotFrm
+            End Function
+
+            Public Function GetQCPlotForm() As ZENDEZO.QCPlotFrm
+                Return My.Forms.QCPlotFrm
+            End Function
+
+            Public Function GetRosePlotForm() As ZENDEZO.RosePlotFrm
+                Return My.Forms.RosePlotFrm
+            End Function
+
+            Public Function GetScatterPlot3DForm() As ZENDEZO.ScatterPlot3DFrm
+                Return My.Forms.ScatterPlot3DFrm
+            End Function
+
+            Public Function GetSurfacePlot3DForm() As ZENDEZO.SurfacePlot3DFrm
+                Return My.Forms.SurfacePlot3DFrm
+            End Function
+
+            Public Function GetSymbol3DForm() As ZENDEZO.Symbol3DFrm
+                Return My.Forms.Symbol3DFrm
+            End Function
+
+            Public Function GetViolinPlotForm() As ZENDEZO.ViolinPlotFrm
+                Return My.Forms.ViolinPlotFrm
+            End Function
+
             Public ReadOnly Property BAPlotFrm() As ZENDEZO.BAPlotFrm
                 Get
                     Return My.Forms.BAPlotFrm
@@ -909,3 +985,14 @@ Namespace Reporting
         End Class
     End Class
 End Namespace
+
+''' <summary>
+''' The same form registry under the name that PlotFormFactory and the plot dialogs give it.
+''' </summary>
+Friend NotInheritable Class AppContext
+    Public Shared ReadOnly Property FormFactory() As Reporting.AppHost.FormFactory
+        Get
+            Return Reporting.AppHost.Forms
+        End Get
+    End Property
+End Class
