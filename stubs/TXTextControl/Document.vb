@@ -107,7 +107,8 @@ Namespace TXTextControl
         Friend _page As Integer
         Friend _line As Integer
         Friend _column As Integer
-        Friend _location As Point
+        ' Set when the control reports its caret: line, page, column and location are then worked out on demand.
+        Friend _owner As TextControl
 
         Public Sub New(ByVal textPosition As Integer)
             _textPosition = textPosition
@@ -127,27 +128,31 @@ Namespace TXTextControl
 
         Public ReadOnly Property Page As Integer
             Get
-                Return _page
+                If _owner Is Nothing Then Return _page
+                Return (Line - 1) \ _owner.LinesPerPage + 1
             End Get
         End Property
 
         ''' <summary>The 1-based line number in the document.</summary>
         Public ReadOnly Property Line As Integer
             Get
-                Return _line
+                If _owner Is Nothing Then Return _line
+                Return _owner.GetLineIndex(_textPosition)
             End Get
         End Property
 
         Public ReadOnly Property Column As Integer
             Get
-                Return _column
+                If _owner Is Nothing Then Return _column
+                Return _textPosition - _owner.LineStarts(Line - 1)
             End Get
         End Property
 
         ''' <summary>The caret's place in the document, in twips.</summary>
         Public ReadOnly Property Location As Point
             Get
-                Return _location
+                If _owner Is Nothing Then Return Point.Empty
+                Return New Point(0, (Line - 1) * _owner.LineHeight)
             End Get
         End Property
     End Class
@@ -334,7 +339,7 @@ Namespace TXTextControl
             End Get
             Set(ByVal value As HorizontalAlignment)
                 _alignment = value
-                Apply()
+                Apply("Alignment")
             End Set
         End Property
 
@@ -345,7 +350,7 @@ Namespace TXTextControl
             End Get
             Set(ByVal value As Integer)
                 _leftIndent = value
-                Apply()
+                Apply("Indent")
             End Set
         End Property
 
@@ -356,7 +361,7 @@ Namespace TXTextControl
             End Get
             Set(ByVal value As Integer)
                 _rightIndent = value
-                Apply()
+                Apply("Indent")
             End Set
         End Property
 
@@ -367,7 +372,7 @@ Namespace TXTextControl
             End Get
             Set(ByVal value As Integer)
                 _hangingIndent = value
-                Apply()
+                Apply("Indent")
             End Set
         End Property
 
@@ -378,7 +383,7 @@ Namespace TXTextControl
             End Get
             Set(ByVal value As Integer())
                 _tabPositions = value
-                Apply()
+                Apply("Tabs")
             End Set
         End Property
 
@@ -392,8 +397,8 @@ Namespace TXTextControl
             End Set
         End Property
 
-        Private Sub Apply()
-            If _owner IsNot Nothing Then _owner.ApplyParagraphFormat(Me)
+        Private Sub Apply(ByVal attribute As String)
+            If _owner IsNot Nothing Then _owner.ApplyParagraphFormat(Me, attribute)
         End Sub
     End Class
 

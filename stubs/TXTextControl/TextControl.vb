@@ -39,6 +39,8 @@ Namespace TXTextControl
         Private _lineStartsVersion As Integer = -1
         Private _lineStarts As New List(Of Integer)
         Private _printPage As Integer
+        Private _lastWriteEnd As Integer = -1
+        Private _lastFormatKey As String
         Friend _extraRanges As List(Of Point)
 
         Public Sub New()
@@ -231,13 +233,8 @@ Namespace TXTextControl
 
         Public Property InputPosition As InputPosition
             Get
-                Dim pos As Integer = SelectionStart
-                Dim line As Integer = GetLineIndex(pos)
-                Dim ip As New InputPosition(pos)
-                ip._line = line
-                ip._column = pos - LineStarts(line - 1)
-                ip._page = (line - 1) \ LinesPerPage + 1
-                ip._location = New Point(0, (line - 1) * LineHeight)
+                Dim ip As New InputPosition(SelectionStart)
+                ip._owner = Me
                 Return ip
             End Get
             Set(ByVal value As InputPosition)
@@ -337,6 +334,7 @@ Namespace TXTextControl
         ''' </summary>
         Friend Sub ReplaceRange(ByVal start As Integer, ByVal length As Integer, ByVal text As String, ByVal editedTable As Table)
             Dim oldLength As Integer = TextLength
+            _lastWriteEnd = -1
             _internalEdit = True
             Try
                 MyBase.Select(start, length)
@@ -387,13 +385,24 @@ Namespace TXTextControl
         Friend Sub WriteText(ByVal value As String, ByVal sel As Selection)
             value = value.Replace(vbCrLf, vbLf).Replace(vbCr, vbLf)
             Dim start As Integer = SelectionStart
+            ' New text takes the format of the text before it, and the paragraph format of the
+            ' paragraph it goes into; the range is formatted only when its format differs.
+            Dim key As String = FormatKey(sel)
+            Dim sameFormat As Boolean = start = _lastWriteEnd AndAlso SelectionLength = 0 AndAlso key = _lastFormatKey
             ReplaceRange(start, SelectionLength, value, Nothing)
             If value.Length = 0 Then Exit Sub
-            MyBase.Select(start, value.Length)
-            SetRangeFormat(sel)
-            If Not InTable(start) Then SetParagraphFormat(sel.ParagraphFormat)
-            MyBase.Select(start + value.Length, 0)
+            If Not sameFormat Then
+                MyBase.Select(start, value.Length)
+                SetRangeFormat(sel)
+                MyBase.Select(start + value.Length, 0)
+            End If
+            _lastWriteEnd = start + value.Length
+            _lastFormatKey = key
         End Sub
+
+        Private Shared Function FormatKey(ByVal sel As Selection) As String
+            Return sel._fontName & "|" & sel._fontSize & "|" & sel._bold & sel._italic & sel.IsUnderlined & "|" & sel._foreColor.ToArgb()
+        End Function
 
         Friend Function GetFont(ByVal sel As Selection) As Font
             Dim style As FontStyle = FontStyle.Regular
@@ -420,6 +429,7 @@ Namespace TXTextControl
 
         ''' <summary>Formats the selected text (and the other cells of a selected column) as the selection says.</summary>
         Friend Sub ApplyCharacterFormat(ByVal sel As Selection)
+            If _extraRanges IsNot Nothing OrElse SelectionLength > 0 Then _lastWriteEnd = -1
             If _extraRanges IsNot Nothing Then
                 Dim savedStart As Integer = SelectionStart
                 Dim savedLength As Integer = SelectionLength
@@ -437,25 +447,30 @@ Namespace TXTextControl
             End If
         End Sub
 
-        Friend Sub ApplyParagraphFormat(ByVal format As ParagraphFormat)
-            ' Inside a table the cells stay on the table's tab stops.
+        ''' <summary>
+        ''' Gives the paragraphs the selection touches the attribute just set (text written later in
+        ''' them, or in paragraphs split from them, keeps it). Inside a table the cells stay on the
+        ''' table's tab stops.
+        ''' </summary>
+        Friend Sub ApplyParagraphFormat(ByVal format As ParagraphFormat, ByVal attribute As String)
             If InTable(SelectionStart) Then Exit Sub
-            SetParagraphFormat(format)
-        End Sub
-
-        Private Sub SetParagraphFormat(ByVal format As ParagraphFormat)
-            Select Case format._alignment
-                Case HorizontalAlignment.Right : SelectionAlignment = System.Windows.Forms.HorizontalAlignment.Right
-                Case HorizontalAlignment.Center : SelectionAlignment = System.Windows.Forms.HorizontalAlignment.Center
-                Case Else : SelectionAlignment = System.Windows.Forms.HorizontalAlignment.Left
+            Select Case attribute
+                Case "Alignment"
+                    Select Case format._alignment
+                        Case HorizontalAlignment.Right : SelectionAlignment = System.Windows.Forms.HorizontalAlignment.Right
+                        Case HorizontalAlignment.Center : SelectionAlignment = System.Windows.Forms.HorizontalAlignment.Center
+                        Case Else : SelectionAlignment = System.Windows.Forms.HorizontalAlignment.Left
+                    End Select
+                Case "Indent"
+                    ' Twips to pixels; the hanging indent places the first line relative to the left indent.
+                    SelectionIndent = Math.Max(0, (format._leftIndent + format._hangingIndent) \ 15)
+                    SelectionHangingIndent = -format._hangingIndent \ 15
+                    SelectionRightIndent = Math.Max(0, format._rightIndent \ 15)
+                Case "Tabs"
+                    If format._tabPositions IsNot Nothing Then
+                        SelectionTabs = format._tabPositions.Where(Function(t) t > 0).Take(32).Select(Function(t) t \ 15).ToArray()
+                    End If
             End Select
-            ' Twips to pixels; the hanging indent places the first line relative to the left indent.
-            SelectionIndent = Math.Max(0, (format._leftIndent + format._hangingIndent) \ 15)
-            SelectionHangingIndent = -format._hangingIndent \ 15
-            SelectionRightIndent = Math.Max(0, format._rightIndent \ 15)
-            If format._tabPositions IsNot Nothing Then
-                SelectionTabs = format._tabPositions.Where(Function(t) t > 0).Take(32).Select(Function(t) t \ 15).ToArray()
-            End If
         End Sub
 
         Friend Sub SetTabStops(ByVal start As Integer, ByVal length As Integer, ByVal twips As Integer())
@@ -500,18 +515,21 @@ Namespace TXTextControl
             Dim width As Integer = Math.Max(1, CInt(size.Width / 15.0 * image.HorizontalScaling / 100.0))
             Dim height As Integer = Math.Max(1, CInt(size.Height / 15.0 * image.VerticalScaling / 100.0))
             Dim oldLength As Integer = TextLength
-            _internalEdit = True
-            Try
-                MyBase.Select(pos, 0)
-                SelectedRtf = PictureRtf(image._picture, width, height)
-            Catch ex As Exception
-            Finally
-                _internalEdit = False
-            End Try
+            ' Mono's RichTextBox does not read pictures from RTF; there the mark alone stands for it.
+            If Type.GetType("Mono.Runtime") Is Nothing Then
+                _internalEdit = True
+                Try
+                    MyBase.Select(pos, 0)
+                    SelectedRtf = PictureRtf(image._picture, width, height)
+                Catch ex As Exception
+                Finally
+                    _internalEdit = False
+                End Try
+            End If
             Dim inserted As Integer = TextLength - oldLength
             If inserted <= 0 Then
-                ' No picture could be shown: an object mark holds its place.
-                ReplaceRange(pos, 0, ChrW(&HFFFC), Nothing)
+                ' No picture could be shown: a mark character holds its place.
+                ReplaceRange(pos, 0, ChrW(&HA4), Nothing)
                 inserted = 1
             Else
                 _lastLength = TextLength
@@ -575,7 +593,7 @@ Namespace TXTextControl
 #Region " Loading and saving "
 
         Public Sub Load(ByVal path As String, ByVal streamType As StreamType)
-            Dim content As String = System.IO.File.ReadAllText(path, System.Text.Encoding.Default)
+            Dim content As String = System.IO.File.ReadAllText(path)
             _internalEdit = True
             Try
                 _targets._items.Clear()
@@ -601,15 +619,15 @@ Namespace TXTextControl
                 Next
             End If
             If streamType = StreamType.RichTextFormat Then
-                System.IO.File.WriteAllText(path, Rtf, System.Text.Encoding.Default)
+                System.IO.File.WriteAllText(path, Rtf, New System.Text.UTF8Encoding(False))
             Else
-                System.IO.File.WriteAllText(path, Text.Replace(vbLf, vbCrLf))
+                System.IO.File.WriteAllText(path, Text.Replace(vbLf, vbCrLf), New System.Text.UTF8Encoding(False))
             End If
         End Sub
 
         ''' <summary>Adds a document from a file at the end of this one.</summary>
         Public Sub Append(ByVal path As String, ByVal streamType As StreamType, ByVal settings As AppendSettings)
-            Dim content As String = System.IO.File.ReadAllText(path, System.Text.Encoding.Default)
+            Dim content As String = System.IO.File.ReadAllText(path)
             MyBase.Select(TextLength, 0)
             If streamType = StreamType.RichTextFormat AndAlso content.TrimStart().StartsWith("{\rtf") Then
                 _internalEdit = True
