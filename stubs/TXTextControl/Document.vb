@@ -42,6 +42,12 @@ Namespace TXTextControl
         None = 20992
     End Enum
 
+    ''' <summary>Kinds of tab stops; the report writers pass 1 and 2.</summary>
+    Public Enum TabType
+        LeftTab = 1
+        RightTab = 2
+    End Enum
+
     Public Enum ImageSaveMode
         SaveAsData = 0
         SaveAsFileReference = 1
@@ -326,7 +332,7 @@ Namespace TXTextControl
         Friend _rightIndent As Integer
         Friend _hangingIndent As Integer
         Friend _tabPositions As Integer()
-        Friend _tabTypes As Integer()
+        Friend _tabTypes As TabType()
 
         Friend Sub New(ByVal owner As TextControl, ByVal ofSelection As Boolean)
             _owner = owner
@@ -388,11 +394,11 @@ Namespace TXTextControl
         End Property
 
         ''' <summary>Kinds of the tab stops; the stand-in keeps them, and all stops align left.</summary>
-        Public Property TabTypes As Integer()
+        Public Property TabTypes As TabType()
             Get
                 Return _tabTypes
             End Get
-            Set(ByVal value As Integer())
+            Set(ByVal value As TabType())
                 _tabTypes = value
             End Set
         End Property

@@ -424,7 +424,8 @@ Namespace TXTextControl
 
         Private Sub SetRangeFormat(ByVal sel As Selection)
             SelectionFont = GetFont(sel)
-            SelectionColor = sel._foreColor
+            ' Text colours have no transparency: a colour read from a setting as 0 shows black.
+            SelectionColor = Color.FromArgb(255, sel._foreColor)
         End Sub
 
         ''' <summary>Formats the selected text (and the other cells of a selected column) as the selection says.</summary>
@@ -477,7 +478,6 @@ Namespace TXTextControl
             Dim savedStart As Integer = SelectionStart
             Dim savedLength As Integer = SelectionLength
             MyBase.Select(start, Math.Max(0, length - 1))
-            SelectionAlignment = System.Windows.Forms.HorizontalAlignment.Left
             SelectionTabs = twips.Take(32).Select(Function(t) Math.Max(1, t \ 15)).ToArray()
             MyBase.Select(savedStart, savedLength)
         End Sub
