@@ -814,11 +814,11 @@ Namespace TXTextControl
             Return True
         End Function
 
-        ''' <summary>The image at the input position, or Nothing.</summary>
+        ''' <summary>The selected image (the selection is the image alone), or Nothing.</summary>
         Public Function GetItem() As Image
-            Dim pos As Integer = _owner.SelectionStart
+            If _owner.SelectionLength <> 1 Then Return Nothing
             For Each img As Image In _items
-                If img._position = pos OrElse (_owner.SelectionLength = 0 AndAlso img._position = pos - 1) Then Return img
+                If img._position = _owner.SelectionStart Then Return img
             Next
             Return Nothing
         End Function

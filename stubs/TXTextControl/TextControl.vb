@@ -801,14 +801,20 @@ Namespace TXTextControl
             MyBase.OnMouseUp(mevent)
             If mevent.Button = MouseButtons.Right Then
                 Dim image As Image = ImageAt(GetCharIndexFromPosition(mevent.Location))
-                If image IsNot Nothing Then RaiseEvent ImageRightClicked(Me, New ImageEventArgs(image))
+                If image IsNot Nothing Then
+                    MyBase.Select(image._position, 1)
+                    RaiseEvent ImageRightClicked(Me, New ImageEventArgs(image))
+                End If
             End If
         End Sub
 
         Protected Overrides Sub OnMouseDoubleClick(ByVal e As MouseEventArgs)
             MyBase.OnMouseDoubleClick(e)
             Dim image As Image = ImageAt(GetCharIndexFromPosition(e.Location))
-            If image IsNot Nothing Then RaiseEvent ImageDoubleClicked(Me, New ImageEventArgs(image))
+            If image IsNot Nothing Then
+                MyBase.Select(image._position, 1)
+                RaiseEvent ImageDoubleClicked(Me, New ImageEventArgs(image))
+            End If
         End Sub
 
         Private Function ImageAt(ByVal position As Integer) As Image
