@@ -147,13 +147,6 @@ Namespace TXTextControl
             End Get
         End Property
 
-        Public ReadOnly Property Column As Integer
-            Get
-                If _owner Is Nothing Then Return _column
-                Return _textPosition - _owner.LineStarts(Line - 1)
-            End Get
-        End Property
-
         ''' <summary>The caret's place in the document, in twips.</summary>
         Public ReadOnly Property Location As Point
             Get
@@ -431,12 +424,6 @@ Namespace TXTextControl
             End Get
         End Property
 
-        Public ReadOnly Property Number As Integer
-            Get
-                Return _number
-            End Get
-        End Property
-
         ''' <summary>The space the line's text takes, in twips.</summary>
         Public ReadOnly Property TextBounds As Rectangle
             Get
@@ -513,15 +500,8 @@ Namespace TXTextControl
     End Class
 
     Public Class Page
-        Friend _number As Integer
         Friend _start As Integer
         Friend _length As Integer
-
-        Public ReadOnly Property Number As Integer
-            Get
-                Return _number
-            End Get
-        End Property
 
         ''' <summary>1-based position of the page's first character.</summary>
         Public ReadOnly Property Start As Integer
@@ -654,10 +634,6 @@ Namespace TXTextControl
             Return True
         End Function
 
-        Public Function Remove(ByVal target As DocumentTarget) As Boolean
-            Return _items.Remove(target)
-        End Function
-
         Friend Overrides Function Ordered() As List(Of Object)
             Return _items.OrderBy(Function(t) CType(t, DocumentTarget)._position).ToList()
         End Function
@@ -682,12 +658,6 @@ Namespace TXTextControl
     Public Class HeaderFooter
         Private ReadOnly _selection As New Selection(Nothing)
         Private ReadOnly _pageNumberFields As New PageNumberFieldCollection()
-
-        Friend Sub New(ByVal type As HeaderFooterType)
-            Me.Type = type
-        End Sub
-
-        Public ReadOnly Property Type As HeaderFooterType
 
         Public ReadOnly Property Selection As Selection
             Get
@@ -720,7 +690,7 @@ Namespace TXTextControl
 
         Public Function Add(ByVal type As HeaderFooterType) As Boolean
             If _items.ContainsKey(type) Then Return False
-            _items(type) = New HeaderFooter(type)
+            _items(type) = New HeaderFooter()
             Return True
         End Function
 
@@ -796,12 +766,6 @@ Namespace TXTextControl
             _owner = owner
         End Sub
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _items.Count
-            End Get
-        End Property
-
         ''' <summary>Inserts the image read from its FileName at a text position, -1 for the input position.</summary>
         Public Function Add(ByVal image As Image, ByVal textPosition As Integer) As Boolean
             If image Is Nothing OrElse _items.Contains(image) Then Return False
@@ -841,18 +805,17 @@ Namespace TXTextControl
     ''' <summary>A link to a document target.</summary>
     Public Class DocumentLink
         Private ReadOnly _owner As TextControl
+        Private ReadOnly _target As DocumentTarget
 
         Public Sub New(ByVal owner As TextControl, ByVal target As DocumentTarget)
             _owner = owner
-            Me.DocumentTarget = target
+            _target = target
         End Sub
-
-        Public ReadOnly Property DocumentTarget As DocumentTarget
 
         ''' <summary>Moves the caret to the linked target and scrolls it into view.</summary>
         Public Function ScrollTo() As Boolean
-            If _owner Is Nothing OrElse DocumentTarget Is Nothing Then Return False
-            _owner.Select(Math.Min(DocumentTarget._position, _owner.TextLength), 0)
+            If _owner Is Nothing OrElse _target Is Nothing Then Return False
+            _owner.Select(Math.Min(_target._position, _owner.TextLength), 0)
             _owner.ScrollToCaret()
             Return True
         End Function

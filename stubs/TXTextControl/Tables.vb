@@ -82,12 +82,6 @@ Namespace TXTextControl
             _row = row
         End Sub
 
-        Public ReadOnly Property Row As Integer
-            Get
-                Return _row
-            End Get
-        End Property
-
         Public ReadOnly Property CellFormat As TableCellFormat
             Get
                 Return _cellFormat
@@ -114,12 +108,6 @@ Namespace TXTextControl
             _column = column
             _width = width
         End Sub
-
-        Public ReadOnly Property Column As Integer
-            Get
-                Return _column
-            End Get
-        End Property
 
         Public ReadOnly Property CellFormat As TableCellFormat
             Get
@@ -156,12 +144,6 @@ Namespace TXTextControl
         Friend Sub New(ByVal table As Table)
             _table = table
         End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _table.RowCount * _table.ColumnCount
-            End Get
-        End Property
 
         Public Function GetItem(ByVal row As Integer, ByVal column As Integer) As TableCell
             Return _table.Cell(row, column)
@@ -406,11 +388,6 @@ Namespace TXTextControl
 
         Public Property GridLines As Boolean = True
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _items.Count
-            End Get
-        End Property
 
         ''' <summary>Inserts an empty table at the input position, starting a new line first if needed.</summary>
         Public Function Add(ByVal rows As Integer, ByVal columns As Integer, ByVal id As Integer) As Boolean

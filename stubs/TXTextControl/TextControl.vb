@@ -318,7 +318,6 @@ Namespace TXTextControl
             Dim firstLine As Integer = (number - 1) * LinesPerPage
             Dim lastLine As Integer = Math.Min(starts.Count, number * LinesPerPage)
             Dim page As New Page()
-            page._number = number
             page._start = If(firstLine < starts.Count, starts(firstLine), TextLength) + 1
             page._length = If(lastLine < starts.Count, starts(lastLine), TextLength) - (page._start - 1)
             Return page
