@@ -185,6 +185,17 @@ Namespace FarPoint.Win.Spread.CellType
         Public Property TextFalse As String = ""
         Public Property FocusRectangle As FarPoint.Win.FocusRectangle
         Public Property TextAlign As FarPoint.Win.ButtonTextAlign
+        Private ReadOnly _pictures(5) As Image
+
+        ''' <summary>The picture drawn for a state: 0 unchecked, 1 checked.</summary>
+        Public Property Picture(ByVal state As Integer) As Image
+            Get
+                Return _pictures(state)
+            End Get
+            Set(ByVal value As Image)
+                _pictures(state) = value
+            End Set
+        End Property
 
         Friend Overrides Function ParseText(ByVal text As String) As Object
             Dim b As Boolean
@@ -209,7 +220,12 @@ Namespace FarPoint.Win.Spread.CellType
             Catch ex As InvalidCastException
             End Try
             Dim box As Integer = Math.Min(13, r.Height - 2)
-            If box > 0 Then ControlPaint.DrawCheckBox(g, r.X + 2, r.Y + (r.Height - box) \ 2, box, box, If(isOn, ButtonState.Checked, ButtonState.Normal))
+            Dim pic As Image = _pictures(If(isOn, 1, 0))
+            If box > 0 AndAlso pic IsNot Nothing Then
+                g.DrawImage(pic, r.X + 2, r.Y + (r.Height - box) \ 2, box, box)
+            ElseIf box > 0 Then
+                ControlPaint.DrawCheckBox(g, r.X + 2, r.Y + (r.Height - box) \ 2, box, box, If(isOn, ButtonState.Checked, ButtonState.Normal))
+            End If
             CellPainter.DrawText(g, New Rectangle(r.X + box + 4, r.Y, Math.Max(0, r.Width - box - 4), r.Height), appearance, FormatValue(value), False)
         End Sub
     End Class
@@ -221,7 +237,36 @@ Namespace FarPoint.Win.Spread.CellType
         Public Property Items As String() = New String() {}
         Public Property Editable As Boolean
         Public Property MaxDrop As Integer = 8
+        Public Property EditorValue As EditorValue = EditorValue.String
+
+        Friend Overrides Function FormatValue(ByVal value As Object) As String
+            If EditorValue = EditorValue.Index AndAlso value IsNot Nothing AndAlso IsNumeric(value) Then
+                Dim i As Integer = CInt(value)
+                If i >= 0 AndAlso i < Items.Length Then Return Items(i)
+            End If
+            Return MyBase.FormatValue(value)
+        End Function
+
+        ''' <summary>Typed text becomes the item's text, or its position when EditorValue is Index.</summary>
+        Friend Overrides Function ParseText(ByVal text As String) As Object
+            If String.IsNullOrEmpty(text) Then Return Nothing
+            If EditorValue = EditorValue.Index Then
+                Dim i As Integer = Array.FindIndex(Items, Function(s) String.Equals(s, text, StringComparison.CurrentCultureIgnoreCase))
+                If i >= 0 Then Return i
+                Dim n As Integer
+                If Integer.TryParse(text, n) Then Return n
+                Return Nothing
+            End If
+            Return text
+        End Function
     End Class
+
+    ''' <summary>What a combo box cell stores: the item's data, its position or its text.</summary>
+    Public Enum EditorValue
+        ItemData = 0
+        Index = 1
+        [String] = 2
+    End Enum
 
     ''' <summary>The text box the grid edits a cell with (FpSpread.EditingControl).</summary>
     Public Class GeneralEditor
@@ -243,6 +288,10 @@ Namespace FarPoint.Win.Spread.CellType
         Public Property NormalForeColor As Color
         Public Property SelectedForeColor As Color
         Public Property GridLineColor As Color
+        Public Property NormalGridLineColor As Color
+        Public Property SelectedGridLineColor As Color
+        Public Property SelectedActiveBackgroundColor As Color
+        Public Property TextAlign As ContentAlignment = ContentAlignment.MiddleCenter
 
         Friend Overridable Sub PaintHeader(ByVal g As Graphics, ByVal r As Rectangle, ByVal appearance As FarPoint.Win.Spread.Appearance, ByVal text As String, ByVal isSelected As Boolean)
             Dim back As Color = If(isSelected AndAlso Not SelectedBackgroundColor.IsEmpty, SelectedBackgroundColor, If(NormalBackgroundColor.IsEmpty, SystemColors.Control, NormalBackgroundColor))
@@ -261,7 +310,8 @@ Namespace FarPoint.Win.Spread.CellType
                 .HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center,
                 .VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center}
             CellPainter.DrawText(g, textRect, a, text, False)
-            ControlPaint.DrawBorder(g, r, If(GridLineColor.IsEmpty, SystemColors.ControlDark, GridLineColor), ButtonBorderStyle.Solid)
+            Dim line As Color = If(isSelected AndAlso Not SelectedGridLineColor.IsEmpty, SelectedGridLineColor, If(Not NormalGridLineColor.IsEmpty, NormalGridLineColor, GridLineColor))
+            ControlPaint.DrawBorder(g, r, If(line.IsEmpty, SystemColors.ControlDark, line), ButtonBorderStyle.Solid)
         End Sub
     End Class
 

@@ -236,11 +236,14 @@ Namespace FarPoint.Win.Spread
     Public Class Column
         Private ReadOnly _sheet As SheetView
         Private ReadOnly _index As Integer, _index2 As Integer
+        ''' <summary>For a header band line: the band's own line data instead of the sheet's.</summary>
+        Private ReadOnly _band As Dictionary(Of Integer, LineData)
 
-        Friend Sub New(ByVal sheet As SheetView, ByVal index As Integer, ByVal index2 As Integer)
+        Friend Sub New(ByVal sheet As SheetView, ByVal index As Integer, ByVal index2 As Integer, Optional ByVal band As Dictionary(Of Integer, LineData) = Nothing)
             _sheet = sheet
             _index = index
             _index2 = Math.Max(index, index2)
+            _band = band
         End Sub
 
         Public ReadOnly Property Index As Integer
@@ -250,6 +253,11 @@ Namespace FarPoint.Win.Spread
         End Property
 
         Private Function Peek() As LineData
+            If _band IsNot Nothing Then
+                Dim d As LineData = Nothing
+                _band.TryGetValue(_index, d)
+                Return d
+            End If
             If _sheet Is Nothing Then Return Nothing
             Return _sheet.PeekColumn(_index)
         End Function
@@ -257,13 +265,26 @@ Namespace FarPoint.Win.Spread
         Private Sub Apply(ByVal act As Action(Of LineData))
             If _sheet Is Nothing Then Return
             For i As Integer = _index To _index2
-                act(_sheet.EnsureColumn(i))
+                If _band IsNot Nothing Then
+                    Dim d As LineData = Nothing
+                    If Not _band.TryGetValue(i, d) Then
+                        d = New LineData()
+                        _band(i) = d
+                    End If
+                    act(d)
+                Else
+                    act(_sheet.EnsureColumn(i))
+                End If
             Next
             _sheet.Invalidate()
         End Sub
 
         Public Property Width As Single
             Get
+                If _band IsNot Nothing Then
+                    Dim d As LineData = Peek()
+                    Return If(d Is Nothing OrElse d.Size < 0, SheetView.DefaultRowHeaderWidth, d.Size)
+                End If
                 If _sheet Is Nothing Then Return SheetView.DefaultColumnWidth
                 Return _sheet.GetColumnWidth(_index)
             End Get
@@ -278,11 +299,11 @@ Namespace FarPoint.Win.Spread
 
         Public Property Label As String
             Get
-                If _sheet Is Nothing Then Return ""
+                If _sheet Is Nothing OrElse _band IsNot Nothing Then Return ""
                 Return _sheet.ColumnHeader.GetLabel(_index)
             End Get
             Set(ByVal v As String)
-                If _sheet Is Nothing Then Return
+                If _sheet Is Nothing OrElse _band IsNot Nothing Then Return
                 For i As Integer = _index To _index2
                     _sheet.ColumnHeader.SetLabel(i, v)
                 Next
@@ -433,9 +454,13 @@ Namespace FarPoint.Win.Spread
 
     Public Class Columns
         Private ReadOnly _sheet As SheetView
+        Private ReadOnly _band As Dictionary(Of Integer, LineData)
+        Private ReadOnly _header As SheetHeader
 
-        Friend Sub New(ByVal sheet As SheetView)
+        Friend Sub New(ByVal sheet As SheetView, Optional ByVal band As Dictionary(Of Integer, LineData) = Nothing, Optional ByVal header As SheetHeader = Nothing)
             _sheet = sheet
+            _band = band
+            _header = header
         End Sub
 
         ''' <summary>Defaults for columns the program has not set; kept apart from the sheet.</summary>
@@ -443,13 +468,13 @@ Namespace FarPoint.Win.Spread
 
         Default Public ReadOnly Property Item(ByVal index As Integer) As Column
             Get
-                Return New Column(_sheet, index, index)
+                Return New Column(_sheet, index, index, _band)
             End Get
         End Property
 
         Default Public ReadOnly Property Item(ByVal index As Integer, ByVal index2 As Integer) As Column
             Get
-                Return New Column(_sheet, index, index2)
+                Return New Column(_sheet, index, index2, _band)
             End Get
         End Property
 
@@ -463,6 +488,7 @@ Namespace FarPoint.Win.Spread
 
         Public ReadOnly Property Count As Integer
             Get
+                If _header IsNot Nothing Then Return _header.BandCount
                 Return _sheet.ColumnCount
             End Get
         End Property
@@ -480,11 +506,14 @@ Namespace FarPoint.Win.Spread
     Public Class Row
         Private ReadOnly _sheet As SheetView
         Private ReadOnly _index As Integer, _index2 As Integer
+        ''' <summary>For a header band line: the band's own line data instead of the sheet's.</summary>
+        Private ReadOnly _band As Dictionary(Of Integer, LineData)
 
-        Friend Sub New(ByVal sheet As SheetView, ByVal index As Integer, ByVal index2 As Integer)
+        Friend Sub New(ByVal sheet As SheetView, ByVal index As Integer, ByVal index2 As Integer, Optional ByVal band As Dictionary(Of Integer, LineData) = Nothing)
             _sheet = sheet
             _index = index
             _index2 = Math.Max(index, index2)
+            _band = band
         End Sub
 
         Public ReadOnly Property Index As Integer
@@ -494,6 +523,11 @@ Namespace FarPoint.Win.Spread
         End Property
 
         Private Function Peek() As LineData
+            If _band IsNot Nothing Then
+                Dim d As LineData = Nothing
+                _band.TryGetValue(_index, d)
+                Return d
+            End If
             If _sheet Is Nothing Then Return Nothing
             Return _sheet.PeekRow(_index)
         End Function
@@ -501,13 +535,26 @@ Namespace FarPoint.Win.Spread
         Private Sub Apply(ByVal act As Action(Of LineData))
             If _sheet Is Nothing Then Return
             For i As Integer = _index To _index2
-                act(_sheet.EnsureRow(i))
+                If _band IsNot Nothing Then
+                    Dim d As LineData = Nothing
+                    If Not _band.TryGetValue(i, d) Then
+                        d = New LineData()
+                        _band(i) = d
+                    End If
+                    act(d)
+                Else
+                    act(_sheet.EnsureRow(i))
+                End If
             Next
             _sheet.Invalidate()
         End Sub
 
         Public Property Height As Single
             Get
+                If _band IsNot Nothing Then
+                    Dim d As LineData = Peek()
+                    Return If(d Is Nothing OrElse d.Size < 0, SheetView.DefaultRowHeight, d.Size)
+                End If
                 If _sheet Is Nothing Then Return SheetView.DefaultRowHeight
                 Return _sheet.GetRowHeight(_index)
             End Get
@@ -522,11 +569,11 @@ Namespace FarPoint.Win.Spread
 
         Public Property Label As String
             Get
-                If _sheet Is Nothing Then Return ""
+                If _sheet Is Nothing OrElse _band IsNot Nothing Then Return ""
                 Return _sheet.RowHeader.GetLabel(_index)
             End Get
             Set(ByVal v As String)
-                If _sheet Is Nothing Then Return
+                If _sheet Is Nothing OrElse _band IsNot Nothing Then Return
                 For i As Integer = _index To _index2
                     _sheet.RowHeader.SetLabel(i, v)
                 Next
@@ -640,9 +687,13 @@ Namespace FarPoint.Win.Spread
 
     Public Class Rows
         Private ReadOnly _sheet As SheetView
+        Private ReadOnly _band As Dictionary(Of Integer, LineData)
+        Private ReadOnly _header As SheetHeader
 
-        Friend Sub New(ByVal sheet As SheetView)
+        Friend Sub New(ByVal sheet As SheetView, Optional ByVal band As Dictionary(Of Integer, LineData) = Nothing, Optional ByVal header As SheetHeader = Nothing)
             _sheet = sheet
+            _band = band
+            _header = header
         End Sub
 
         ''' <summary>Defaults for rows the program has not set; kept apart from the sheet.</summary>
@@ -650,13 +701,13 @@ Namespace FarPoint.Win.Spread
 
         Default Public ReadOnly Property Item(ByVal index As Integer) As Row
             Get
-                Return New Row(_sheet, index, index)
+                Return New Row(_sheet, index, index, _band)
             End Get
         End Property
 
         Default Public ReadOnly Property Item(ByVal index As Integer, ByVal index2 As Integer) As Row
             Get
-                Return New Row(_sheet, index, index2)
+                Return New Row(_sheet, index, index2, _band)
             End Get
         End Property
 
@@ -670,6 +721,7 @@ Namespace FarPoint.Win.Spread
 
         Public ReadOnly Property Count As Integer
             Get
+                If _header IsNot Nothing Then Return _header.BandCount
                 Return _sheet.RowCount
             End Get
         End Property

@@ -160,6 +160,7 @@ Namespace FarPoint.Win.Spread
         Public Property SuspendAnimations As Boolean
         Public Property TabStripPolicy As Integer
         Public Property FocusRenderer As FocusIndicatorRenderer
+        Public Property InterfaceRenderer As Object
         Public Property DefaultSkin As SpreadSkin
         Public ReadOnly Property HorizontalScrollBar As New FpScrollBar()
         Public ReadOnly Property VerticalScrollBar As New FpScrollBar()
@@ -441,8 +442,49 @@ Namespace FarPoint.Win.Spread
             RaiseEvent TopChange(Me, New TopChangeEventArgs(rowViewportIndex, old, row))
         End Sub
 
+        ''' <summary>Column viewports share one left column in this grid; their count is kept for the callers.</summary>
         Public Function GetColumnViewportCount() As Integer
-            Return 1
+            Return _columnViewports
+        End Function
+        Private _columnViewports As Integer = 1
+
+        Public Sub AddViewport(ByVal rowViewportIndex As Integer, ByVal columnViewportIndex As Integer)
+            If columnViewportIndex >= 0 Then _columnViewports += 1
+        End Sub
+
+        Public Sub RemoveViewport(ByVal rowViewportIndex As Integer, ByVal columnViewportIndex As Integer)
+            If columnViewportIndex >= 0 AndAlso _columnViewports > 1 Then _columnViewports -= 1
+        End Sub
+
+        Public Function GetActiveRowViewportIndex() As Integer
+            Return 0
+        End Function
+
+        Public Function GetActiveColumnViewportIndex() As Integer
+            Return 0
+        End Function
+
+        Public Function GetCellRectangle(ByVal rowViewportIndex As Integer, ByVal columnViewportIndex As Integer, ByVal row As Integer, ByVal column As Integer) As Rectangle
+            Return CellRectangle(row, column)
+        End Function
+
+        ''' <summary>Which part of the grid a point falls on.</summary>
+        Public Function HitTest(ByVal x As Integer, ByVal y As Integer) As HitTestInformation
+            Dim row, column As Integer
+            If Sheet() Is Nothing Then Return New HitTestInformation(HitTestType.None, Nothing)
+            HitTestCell(New Point(x, y), row, column)
+            Dim edge As Integer = ResizeEdgeAt(New Point(x, y))
+            Dim type As HitTestType = HitTestType.None
+            If row = -1 AndAlso column = -1 Then
+                type = HitTestType.SheetCorner
+            ElseIf row = -1 Then
+                type = HitTestType.ColumnHeader
+            ElseIf column = -1 Then
+                type = HitTestType.RowHeader
+            ElseIf row >= 0 AndAlso column >= 0 Then
+                type = HitTestType.Viewport
+            End If
+            Return New HitTestInformation(type, New HeaderHitTestInformation(row, column, edge >= 0, edge))
         End Function
 
         Public Function GetRowViewportCount() As Integer
@@ -961,7 +1003,7 @@ Namespace FarPoint.Win.Spread
             If s.Cells(r, c).Locked AndAlso s.Protect Then Return
             _editRow = r
             _editColumn = c
-            Dim ct As CellType.BaseCellType = If(s.GetCellType(r, c), New CellType.GeneralCellType())
+            Dim ct As CellType.BaseCellType = EditorTypeOf(s, r, c)
             ct.EditorControl = _editor
             _editing = True
             _editor.Font = s.Font()
@@ -974,12 +1016,20 @@ Namespace FarPoint.Win.Spread
             RaiseEvent EditModeOn(Me, EventArgs.Empty)
         End Sub
 
+        ''' <summary>The type that edits a cell: the column's or the sheet's editor, else the cell's type.</summary>
+        Private Shared Function EditorTypeOf(ByVal s As SheetView, ByVal row As Integer, ByVal column As Integer) As CellType.BaseCellType
+            Dim ct As CellType.BaseCellType = TryCast(s.Columns(column).Editor, CellType.BaseCellType)
+            If ct Is Nothing Then ct = TryCast(s.DefaultStyle.Editor, CellType.BaseCellType)
+            If ct Is Nothing Then ct = s.GetCellType(row, column)
+            Return If(ct, New CellType.GeneralCellType())
+        End Function
+
         ''' <summary>Closes the editor and stores its value in the cell.</summary>
         Public Sub StopCellEditing()
             If Not _editing Then Return
             Dim s As SheetView = Sheet()
             _editing = False
-            Dim ct As CellType.BaseCellType = If(s.GetCellType(_editRow, _editColumn), New CellType.GeneralCellType())
+            Dim ct As CellType.BaseCellType = EditorTypeOf(s, _editRow, _editColumn)
             ct.EditorControl = _editor
             Dim value As Object = ct.GetEditorValue()
             ct.EditorControl = Nothing

@@ -24,6 +24,24 @@ Namespace FarPoint.Win.Spread.Model
             Return rowIn AndAlso colIn
         End Function
 
+        ''' <summary>True when the range lies inside the sheet (-1 stands for whole rows or columns).</summary>
+        Public Function IsValidRange(ByVal sheet As SheetView, ByVal allowEmpty As Boolean) As Boolean
+            If sheet Is Nothing Then Return False
+            If Not allowEmpty AndAlso ((Row <> -1 AndAlso RowCount <= 0) OrElse (Column <> -1 AndAlso ColumnCount <= 0)) Then Return False
+            If Row < -1 OrElse Column < -1 Then Return False
+            If Row <> -1 AndAlso Row + Math.Max(0, RowCount) > sheet.RowCount Then Return False
+            If Column <> -1 AndAlso Column + Math.Max(0, ColumnCount) > sheet.ColumnCount Then Return False
+            Return True
+        End Function
+
+        Public Function IntersectColumn(ByVal column As Integer) As Boolean
+            Return Me.Column = -1 OrElse (column >= Me.Column AndAlso column < Me.Column + ColumnCount)
+        End Function
+
+        Public Function IntersectRow(ByVal row As Integer) As Boolean
+            Return Me.Row = -1 OrElse (row >= Me.Row AndAlso row < Me.Row + RowCount)
+        End Function
+
         Public Overrides Function ToString() As String
             Return String.Format("CellRange(Row={0}, Column={1}, RowCount={2}, ColumnCount={3})", Row, Column, RowCount, ColumnCount)
         End Function

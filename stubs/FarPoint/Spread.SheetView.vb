@@ -65,6 +65,7 @@ Namespace FarPoint.Win.Spread
 
         Friend Const DefaultColumnWidth As Integer = 60
         Friend Const DefaultRowHeight As Integer = 20
+        Friend Const DefaultRowHeaderWidth As Integer = 40
 
         Private _cellMap As New Dictionary(Of Long, CellData)
         Private _columnMap As New Dictionary(Of Integer, LineData)
@@ -86,6 +87,7 @@ Namespace FarPoint.Win.Spread
         Public Sub New()
             ColumnHeader = New SheetHeader(Me, True)
             RowHeader = New SheetHeader(Me, False)
+            RowHeader.AutoText = HeaderAutoText.Numbers
             ColumnFooter = New SheetHeader(Me, True)
             ColumnFooter.Visible = False
             Models = New SheetViewModels(Me)
@@ -126,6 +128,8 @@ Namespace FarPoint.Win.Spread
         Public ReadOnly Property ColumnHeader As SheetHeader
         Public ReadOnly Property RowHeader As SheetHeader
         Public ReadOnly Property ColumnFooter As SheetHeader
+        Public ReadOnly Property SheetCorner As New SheetCornerInfo(Me)
+        Public Property OperationMode As OperationMode = OperationMode.Normal
         Public ReadOnly Property Models As SheetViewModels
         Public ReadOnly Property Cells As Cells
         Public ReadOnly Property Columns As Columns
@@ -519,6 +523,34 @@ Namespace FarPoint.Win.Spread
             Return tallest
         End Function
 
+        Public Property ColumnHeaderAutoText As HeaderAutoText
+            Get
+                Return ColumnHeader.AutoText
+            End Get
+            Set(ByVal value As HeaderAutoText)
+                ColumnHeader.AutoText = value
+                Invalidate()
+            End Set
+        End Property
+
+        Public Property RowHeaderAutoText As HeaderAutoText
+            Get
+                Return RowHeader.AutoText
+            End Get
+            Set(ByVal value As HeaderAutoText)
+                RowHeader.AutoText = value
+                Invalidate()
+            End Set
+        End Property
+
+        ''' <summary>Joins a block of cells into one shown by its top-left cell.</summary>
+        Public Sub AddSpanCell(ByVal row As Integer, ByVal column As Integer, ByVal rowCount As Integer, ByVal columnCount As Integer)
+            Dim d As CellData = EnsureCell(row, column)
+            d.RowSpan = Math.Max(1, rowCount)
+            d.ColumnSpan = Math.Max(1, columnCount)
+            Invalidate()
+        End Sub
+
         Public Sub SetColumnLabel(ByVal row As Integer, ByVal column As Integer, ByVal label As String)
             ColumnHeader.SetText(row, column, label)
         End Sub
@@ -894,6 +926,21 @@ Namespace FarPoint.Win.Spread
         Tag = 4
     End Enum
 
+    ''' <summary>The corner where the headers meet: its own row and column sizes.</summary>
+    Public Class SheetCornerInfo
+        Private ReadOnly _rowBand As New Dictionary(Of Integer, LineData)
+        Private ReadOnly _columnBand As New Dictionary(Of Integer, LineData)
+
+        Friend Sub New(ByVal sheet As SheetView)
+            Rows = New Rows(sheet, _rowBand)
+            Columns = New Columns(sheet, _columnBand)
+        End Sub
+
+        Public ReadOnly Property Rows As Rows
+        Public ReadOnly Property Columns As Columns
+        Public ReadOnly Property DefaultStyle As New StyleInfo()
+    End Class
+
     ''' <summary>The filter bar of a sheet; only its default style is set by the program.</summary>
     Public Class SheetFilterBar
         Public ReadOnly Property DefaultStyle As New StyleInfo()
@@ -917,11 +964,11 @@ Namespace FarPoint.Win.Spread
             Me.IsColumnHeader = isColumnHeader
             Cells = New HeaderCells(Me)
             If isColumnHeader Then
-                Rows = New HeaderLines(Me, True)
-                Columns = New HeaderLines(Me, False)
+                Rows = New Rows(sheet, Lines, Me)
+                Columns = New Columns(sheet)
             Else
-                Rows = New HeaderLines(Me, True)
-                Columns = New HeaderLines(Me, False)
+                Rows = New Rows(sheet)
+                Columns = New Columns(sheet, Lines, Me)
             End If
         End Sub
 
@@ -930,8 +977,10 @@ Namespace FarPoint.Win.Spread
         Public Property AutoTextIndex As Integer = -1
         Public ReadOnly Property DefaultStyle As New StyleInfo()
         Public ReadOnly Property Cells As HeaderCells
-        Public ReadOnly Property Rows As HeaderLines
-        Public ReadOnly Property Columns As HeaderLines
+        ''' <summary>Header rows (column header) or the sheet's rows (row header).</summary>
+        Public ReadOnly Property Rows As Rows
+        ''' <summary>The sheet's columns (column header) or header columns (row header).</summary>
+        Public ReadOnly Property Columns As Columns
 
         Friend ReadOnly Property Sheet As SheetView
             Get
@@ -1119,120 +1168,6 @@ Namespace FarPoint.Win.Spread
         Public Property CellType As CellType.BaseCellType
         Public Property ColumnSpan As Integer = 1
         Public Property RowSpan As Integer = 1
-    End Class
-
-    ''' <summary>The rows or the columns of a header band.</summary>
-    Public Class HeaderLines
-        Private ReadOnly _header As SheetHeader
-        Private ReadOnly _isRows As Boolean
-
-        Friend Sub New(ByVal header As SheetHeader, ByVal isRows As Boolean)
-            _header = header
-            _isRows = isRows
-        End Sub
-
-        Public ReadOnly Property [Default] As New HeaderLine(Nothing, -1, False)
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As HeaderLine
-            Get
-                Return New HeaderLine(_header, index, _isRows)
-            End Get
-        End Property
-
-        Public Function [Get](ByVal index As Integer) As HeaderLine
-            Return Item(index)
-        End Function
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return If(_isRows, _header.RowCount, _header.ColumnCount)
-            End Get
-        End Property
-    End Class
-
-    ''' <summary>A row or column of a header band: its size and the defaults of its cells.</summary>
-    Public Class HeaderLine
-        Private ReadOnly _header As SheetHeader
-        Private ReadOnly _index As Integer
-        Private ReadOnly _isRow As Boolean
-        Private ReadOnly _own As New LineData()
-
-        Friend Sub New(ByVal header As SheetHeader, ByVal index As Integer, ByVal isRow As Boolean)
-            _header = header
-            _index = index
-            _isRow = isRow
-        End Sub
-
-        ''' <summary>The band's own line data (header rows of a column header, header columns of a row header), else the sheet's.</summary>
-        Private Function Data() As LineData
-            If _header Is Nothing Then Return _own
-            Dim band As Boolean = (_header.IsColumnHeader = _isRow)
-            If band Then
-                Dim d As LineData = Nothing
-                If Not _header.Lines.TryGetValue(_index, d) Then
-                    d = New LineData()
-                    _header.Lines(_index) = d
-                End If
-                Return d
-            End If
-            Return If(_isRow, _header.Sheet.EnsureRow(_index), _header.Sheet.EnsureColumn(_index))
-        End Function
-
-        Public Property Width As Single
-            Get
-                Dim d As LineData = Data()
-                Return If(d.Size < 0, If(_header IsNot Nothing AndAlso Not _header.IsColumnHeader, 40, SheetView.DefaultColumnWidth), d.Size)
-            End Get
-            Set(ByVal value As Single)
-                Data().Size = value
-            End Set
-        End Property
-
-        Public Property Height As Single
-            Get
-                Dim d As LineData = Data()
-                Return If(d.Size < 0, SheetView.DefaultRowHeight, d.Size)
-            End Get
-            Set(ByVal value As Single)
-                Data().Size = value
-            End Set
-        End Property
-
-        Public Property Label As String
-            Get
-                If _header Is Nothing Then Return ""
-                Return _header.GetLabel(_index)
-            End Get
-            Set(ByVal value As String)
-                If _header IsNot Nothing Then _header.SetLabel(_index, value)
-            End Set
-        End Property
-
-        Public Property Visible As Boolean
-            Get
-                Return Data().Visible
-            End Get
-            Set(ByVal value As Boolean)
-                Data().Visible = value
-            End Set
-        End Property
-
-        Public Property Resizable As Boolean
-            Get
-                Return Data().Resizable
-            End Get
-            Set(ByVal value As Boolean)
-                Data().Resizable = value
-            End Set
-        End Property
-
-        Public Property BackColor As Color
-        Public Property ForeColor As Color
-        Public Property Font As Font
-        Public Property HorizontalAlignment As CellHorizontalAlignment
-        Public Property VerticalAlignment As CellVerticalAlignment
-        Public Property Renderer As Object
-        Public Property Tag As Object
     End Class
 
 End Namespace

@@ -177,6 +177,23 @@ Namespace FarPoint.Win.Spread
         Both = 3
     End Enum
 
+    Public Enum OperationMode
+        Normal = 0
+        [ReadOnly] = 1
+        RowMode = 2
+        SingleSelect = 3
+        MultiSelect = 4
+        ExtendedSelect = 5
+    End Enum
+
+    Public Enum HitTestType
+        None = 0
+        Viewport = 1
+        RowHeader = 2
+        SheetCorner = 3
+        ColumnHeader = 4
+    End Enum
+
     Public Enum ResetOption
         None = 0
         All = 1
@@ -422,6 +439,9 @@ Namespace FarPoint.Win.Spread
         Public Property Renderer As Object
         Public Property Border As Object
         Public Property TabStop As Boolean = True
+        ''' <summary>The cell type that edits cells of this style (its SetEditorValue and GetEditorValue are used).</summary>
+        Public Property Editor As Object
+        Public Property CellPadding As New CellPadding(0)
     End Class
 
     ''' <summary>Space between a cell's border and its content.</summary>
@@ -854,6 +874,31 @@ Namespace FarPoint.Win.Spread
         Public Property Printer As String = ""
     End Class
 #End Region
+
+    ''' <summary>Where a point of the grid falls: the part and, for a column header, the resize edge.</summary>
+    Public Class HitTestInformation
+        Public ReadOnly Property Type As HitTestType
+        Public ReadOnly Property HeaderInfo As HeaderHitTestInformation
+
+        Public Sub New(ByVal type As HitTestType, ByVal headerInfo As HeaderHitTestInformation)
+            Me.Type = type
+            Me.HeaderInfo = headerInfo
+        End Sub
+    End Class
+
+    Public Class HeaderHitTestInformation
+        Public ReadOnly Property Row As Integer
+        Public ReadOnly Property Column As Integer
+        Public ReadOnly Property InColumnResize As Boolean
+        Public ReadOnly Property ResizingColumn As Integer
+
+        Public Sub New(ByVal row As Integer, ByVal column As Integer, ByVal inColumnResize As Boolean, ByVal resizingColumn As Integer)
+            Me.Row = row
+            Me.Column = column
+            Me.InColumnResize = inColumnResize
+            Me.ResizingColumn = resizingColumn
+        End Sub
+    End Class
 
     ''' <summary>What an undo action receives as sender: the grid and the sheet it shows.</summary>
     Public Class SpreadView
