@@ -259,6 +259,7 @@ Namespace FarPoint.Win.Spread
                 Return d
             End If
             If _sheet Is Nothing Then Return Nothing
+            If _index = -1 Then Return _sheet.DefaultColumn
             Return _sheet.PeekColumn(_index)
         End Function
 
@@ -272,6 +273,8 @@ Namespace FarPoint.Win.Spread
                         _band(i) = d
                     End If
                     act(d)
+                ElseIf i = -1 Then
+                    act(_sheet.DefaultColumn)
                 Else
                     act(_sheet.EnsureColumn(i))
                 End If
@@ -463,8 +466,12 @@ Namespace FarPoint.Win.Spread
             _header = header
         End Sub
 
-        ''' <summary>Defaults for columns the program has not set; kept apart from the sheet.</summary>
-        Public ReadOnly Property [Default] As New Column(Nothing, -1, -1)
+        ''' <summary>Defaults for the columns not set one by one.</summary>
+        Public ReadOnly Property [Default] As Column
+            Get
+                Return New Column(_sheet, -1, -1, _band)
+            End Get
+        End Property
 
         Default Public ReadOnly Property Item(ByVal index As Integer) As Column
             Get
@@ -529,6 +536,7 @@ Namespace FarPoint.Win.Spread
                 Return d
             End If
             If _sheet Is Nothing Then Return Nothing
+            If _index = -1 Then Return _sheet.DefaultRow
             Return _sheet.PeekRow(_index)
         End Function
 
@@ -542,6 +550,8 @@ Namespace FarPoint.Win.Spread
                         _band(i) = d
                     End If
                     act(d)
+                ElseIf i = -1 Then
+                    act(_sheet.DefaultRow)
                 Else
                     act(_sheet.EnsureRow(i))
                 End If
@@ -696,8 +706,12 @@ Namespace FarPoint.Win.Spread
             _header = header
         End Sub
 
-        ''' <summary>Defaults for rows the program has not set; kept apart from the sheet.</summary>
-        Public ReadOnly Property [Default] As New Row(Nothing, -1, -1)
+        ''' <summary>Defaults for the rows not set one by one.</summary>
+        Public ReadOnly Property [Default] As Row
+            Get
+                Return New Row(_sheet, -1, -1, _band)
+            End Get
+        End Property
 
         Default Public ReadOnly Property Item(ByVal index As Integer) As Row
             Get

@@ -91,11 +91,13 @@ Namespace FarPoint.Win.Spread
         Public Event CellDoubleClick As CellClickEventHandler
         Public Event LeftChange As LeftChangeEventHandler
         Public Event TopChange As TopChangeEventHandler
+        Public Event ColumnWidthChanging As ColumnWidthChangingEventHandler
         Public Event ColumnWidthChanged As ColumnWidthChangedEventHandler
         Public Event ColumnViewportWidthChanged As ColumnViewportWidthChangedEventHandler
         Public Event ScrollTipFetch As ScrollTipFetchEventHandler
         Public Event DragDropBlock As DragDropBlockEventHandler
         Public Event SelectionChanged As EventHandler
+        Public Event UserZooming As ZoomEventHandler
 
         Public Sub New()
             SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.UserPaint Or ControlStyles.Selectable Or ControlStyles.ResizeRedraw, True)
@@ -800,10 +802,7 @@ Namespace FarPoint.Win.Spread
             MyBase.OnMouseMove(e)
             Dim s As SheetView = Sheet()
             If s Is Nothing Then Return
-            If _resizeColumn >= 0 Then
-                s.SetColumnWidth(_resizeColumn, Math.Max(0, _resizeStartWidth + CInt((e.X - _resizeStartX) / ZoomFactor)))
-                Return
-            End If
+            If _resizeColumn >= 0 Then Return
             Cursor = If(ResizeEdgeAt(e.Location) >= 0, GetCursor(CursorType.ColumnResize), GetCursor(CursorType.Normal))
             If e.Button = MouseButtons.Left AndAlso _dragAnchorRow >= 0 Then
                 Dim row, column As Integer
@@ -821,8 +820,25 @@ Namespace FarPoint.Win.Spread
             If _resizeColumn >= 0 Then
                 Dim c As Integer = _resizeColumn
                 _resizeColumn = -1
-                If Sheet() IsNot Nothing AndAlso Sheet().GetColumnWidth(c) <> _resizeStartWidth Then
-                    RaiseEvent ColumnWidthChanged(Me, New ColumnWidthChangedEventArgs(New Integer() {c}))
+                Dim width As Integer = Math.Max(0, _resizeStartWidth + CInt((e.X - _resizeStartX) / ZoomFactor))
+                If Sheet() IsNot Nothing AndAlso width <> _resizeStartWidth Then
+                    ' Columns of a selected whole-column block are resized together.
+                    Dim blocks As New ArrayList()
+                    For Each r As CellRange In Sheet().GetSelections()
+                        If r.Row = -1 AndAlso r.Column >= 0 AndAlso r.IntersectColumn(c) Then blocks.Add(New ColumnWidthChangeExtents(r.Column, r.Column + r.ColumnCount - 1))
+                    Next
+                    If blocks.Count = 0 Then blocks.Add(New ColumnWidthChangeExtents(c, c))
+                    Dim changing As New ColumnWidthChangingEventArgs(New SpreadView(Me), blocks, width)
+                    RaiseEvent ColumnWidthChanging(Me, changing)
+                    If Not changing.Cancel Then
+                        For Each ext As ColumnWidthChangeExtents In blocks
+                            For i As Integer = ext.FirstColumn To ext.LastColumn
+                                Sheet().SetColumnWidth(i, width)
+                            Next
+                        Next
+                        PositionEditor()
+                        RaiseEvent ColumnWidthChanged(Me, New ColumnWidthChangedEventArgs(New SpreadView(Me), blocks))
+                    End If
                 End If
             End If
             _dragAnchorRow = -1
@@ -841,6 +857,13 @@ Namespace FarPoint.Win.Spread
 
         Protected Overrides Sub OnMouseWheel(ByVal e As MouseEventArgs)
             MyBase.OnMouseWheel(e)
+            If (ModifierKeys And Keys.Control) <> 0 Then
+                If Not AllowUserZoom Then Return
+                Dim z As New ZoomEventArgs(ZoomFactor, Math.Max(0.1F, Math.Min(4.0F, ZoomFactor + Math.Sign(e.Delta) * 0.1F)))
+                RaiseEvent UserZooming(Me, z)
+                If Not z.Cancel Then ZoomFactor = z.NewZoomFactor
+                Return
+            End If
             SetViewportTopRow(0, _topRow - Math.Sign(e.Delta) * 3)
         End Sub
 #End Region

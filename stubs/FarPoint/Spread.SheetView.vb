@@ -76,6 +76,9 @@ Namespace FarPoint.Win.Spread
         Private _activeColumn As Integer
         Friend ReadOnly SelectionModel As New DefaultSheetSelectionModel()
         Private _zoom As Single = 1.0F
+        ''' <summary>What Columns.Default and Rows.Default set: the size and defaults of lines not set one by one.</summary>
+        Friend ReadOnly DefaultColumn As New LineData()
+        Friend ReadOnly DefaultRow As New LineData()
 
         ''' <summary>The grid that shows this sheet (set when the sheet is added to a grid).</summary>
         Friend Owner As FpSpread
@@ -467,7 +470,7 @@ Namespace FarPoint.Win.Spread
 #Region "Rows and columns"
         Public Function GetColumnWidth(ByVal column As Integer) As Integer
             Dim d As LineData = PeekColumn(column)
-            If d Is Nothing OrElse d.Size < 0 Then Return DefaultColumnWidth
+            If d Is Nothing OrElse d.Size < 0 Then Return If(DefaultColumn.Size < 0, DefaultColumnWidth, CInt(DefaultColumn.Size))
             Return CInt(d.Size)
         End Function
 
@@ -478,7 +481,7 @@ Namespace FarPoint.Win.Spread
 
         Public Function GetRowHeight(ByVal row As Integer) As Integer
             Dim d As LineData = PeekRow(row)
-            If d Is Nothing OrElse d.Size < 0 Then Return DefaultRowHeight
+            If d Is Nothing OrElse d.Size < 0 Then Return If(DefaultRow.Size < 0, DefaultRowHeight, CInt(DefaultRow.Size))
             Return CInt(d.Size)
         End Function
 
@@ -640,7 +643,10 @@ Namespace FarPoint.Win.Spread
             Dim order As List(Of Integer) = Enumerable.Range(row, count).ToList()
             order.Sort(Function(a, b)
                            For Each k As SortInfo In keys
-                               Dim cmp As Integer = CompareValues(GetValue(a, k.Index), GetValue(b, k.Index))
+                               Dim va As Object = GetValue(a, k.Index), vb As Object = GetValue(b, k.Index)
+                               Dim ea As Boolean = IsEmptyValue(va), eb As Boolean = IsEmptyValue(vb)
+                               If ea <> eb Then Return If(ea, 1, -1)
+                               Dim cmp As Integer = CompareValues(va, vb)
                                If cmp <> 0 Then Return If(k.Ascending, cmp, -cmp)
                            Next
                            Return a.CompareTo(b)
@@ -668,6 +674,10 @@ Namespace FarPoint.Win.Spread
 
         Public Function SortRows(ByVal column As Integer, ByVal ascending As Boolean, ByVal showIndicator As Boolean) As Boolean
             Return SortRows(0, NonEmptyRowCount, New SortInfo() {New SortInfo(column, ascending)})
+        End Function
+
+        Private Shared Function IsEmptyValue(ByVal v As Object) As Boolean
+            Return v Is Nothing OrElse (TypeOf v Is String AndAlso CStr(v).Length = 0)
         End Function
 
         Friend Shared Function CompareValues(ByVal a As Object, ByVal b As Object) As Integer

@@ -358,14 +358,59 @@ Namespace FarPoint.Win.Spread
 
     Public Delegate Sub ColumnViewportWidthChangedEventHandler(ByVal sender As Object, ByVal e As ColumnViewportWidthChangedEventArgs)
 
-    ''' <summary>The user resized columns.</summary>
+    ''' <summary>A block of columns, first to last, that the user resized together.</summary>
+    Public Class ColumnWidthChangeExtents
+        Public ReadOnly Property FirstColumn As Integer
+        Public ReadOnly Property LastColumn As Integer
+
+        Public Sub New(ByVal firstColumn As Integer, ByVal lastColumn As Integer)
+            Me.FirstColumn = firstColumn
+            Me.LastColumn = lastColumn
+        End Sub
+    End Class
+
+    ''' <summary>The user zooms the grid; the handler may change NewZoomFactor or cancel.</summary>
+    Public Class ZoomEventArgs
+        Inherits CancelEventArgs
+
+        Public ReadOnly Property OldZoomFactor As Single
+        Public Property NewZoomFactor As Single
+
+        Public Sub New(ByVal oldZoomFactor As Single, ByVal newZoomFactor As Single)
+            Me.OldZoomFactor = oldZoomFactor
+            Me.NewZoomFactor = newZoomFactor
+        End Sub
+    End Class
+
+    Public Delegate Sub ZoomEventHandler(ByVal sender As Object, ByVal e As ZoomEventArgs)
+
+    ''' <summary>The user is about to resize columns to Width; ColumnList holds ColumnWidthChangeExtents.</summary>
+    Public Class ColumnWidthChangingEventArgs
+        Inherits CancelEventArgs
+
+        Public ReadOnly Property View As SpreadView
+        Public ReadOnly Property ColumnList As ArrayList
+        Public ReadOnly Property Width As Integer
+
+        Public Sub New(ByVal view As SpreadView, ByVal columnList As ArrayList, ByVal width As Integer)
+            Me.View = view
+            Me.ColumnList = columnList
+            Me.Width = width
+        End Sub
+    End Class
+
+    Public Delegate Sub ColumnWidthChangingEventHandler(ByVal sender As Object, ByVal e As ColumnWidthChangingEventArgs)
+
+    ''' <summary>The user resized columns; ColumnList holds ColumnWidthChangeExtents.</summary>
     Public Class ColumnWidthChangedEventArgs
         Inherits EventArgs
 
-        Public ReadOnly Property ColumnList As Integer()
+        Public ReadOnly Property View As SpreadView
+        Public ReadOnly Property ColumnList As ArrayList
 
-        Public Sub New(ByVal columns As Integer())
-            ColumnList = columns
+        Public Sub New(ByVal view As SpreadView, ByVal columnList As ArrayList)
+            Me.View = view
+            Me.ColumnList = columnList
         End Sub
     End Class
 
