@@ -272,7 +272,7 @@ Namespace FarPoint.Win.Spread.CellType
     Public Class GeneralEditor
         Inherits TextBox
 
-        Public Property AcceptsArrowKeys As FarPoint.Win.SuperEdit.AcceptsArrowKeys
+        Public Property AcceptsArrowKeys As FarPoint.Win.SuperEdit.AcceptsArrowKeys = FarPoint.Win.SuperEdit.AcceptsArrowKeys.LeftRight
     End Class
 
     ''' <summary>Renderer of column header cells: the header text and an optional picture.</summary>

@@ -1094,7 +1094,23 @@ Namespace FarPoint.Win.Spread
         End Sub
 
         Private Sub OnEditorKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
-            If RunMappedAction(New Keystroke(e.KeyCode, e.Modifiers), InputMapMode.WhenAncestorOfFocused) Then
+            Dim actionKey As Object = _inputMaps(InputMapMode.WhenAncestorOfFocused).Get(New Keystroke(e.KeyCode, e.Modifiers))
+            If actionKey IsNot Nothing Then
+                If Object.Equals(actionKey, SpreadActions.None) Then
+                    ' No action: Enter still ends the edit, in place.
+                    If e.KeyCode = Keys.Enter Then
+                        StopCellEditing()
+                        e.SuppressKeyPress = True
+                    End If
+                    Return
+                End If
+                Dim action As Action = _actionMap.Get(actionKey)
+                If action IsNot Nothing Then
+                    action.PerformAction(New SpreadView(Me))
+                Else
+                    StopCellEditing()
+                    RunBuiltIn(actionKey)
+                End If
                 e.Handled = True
                 e.SuppressKeyPress = True
                 Return
@@ -1107,10 +1123,18 @@ Namespace FarPoint.Win.Spread
                 Case Keys.Escape
                     CancelCellEditing()
                     e.SuppressKeyPress = True
-                Case Keys.Up, Keys.Down
-                    StopCellEditing()
-                    OnKeyDown(e)
-                    e.SuppressKeyPress = True
+                Case Keys.Up, Keys.Down, Keys.Left, Keys.Right
+                    ' Arrows the editor does not accept end the edit and move the active cell.
+                    Dim accepts As FarPoint.Win.SuperEdit.AcceptsArrowKeys = _editor.AcceptsArrowKeys
+                    Dim upDown As Boolean = e.KeyCode = Keys.Up OrElse e.KeyCode = Keys.Down
+                    Dim kept As Boolean = accepts = FarPoint.Win.SuperEdit.AcceptsArrowKeys.AllArrows OrElse
+                        (upDown AndAlso accepts = FarPoint.Win.SuperEdit.AcceptsArrowKeys.UpDown) OrElse
+                        (Not upDown AndAlso accepts = FarPoint.Win.SuperEdit.AcceptsArrowKeys.LeftRight)
+                    If Not kept Then
+                        StopCellEditing()
+                        OnKeyDown(e)
+                        e.SuppressKeyPress = True
+                    End If
             End Select
         End Sub
 
