@@ -28,6 +28,7 @@ Namespace FarPoint.Win.Spread
         End Property
 
         Public Function Add(ByVal sheet As SheetView) As Integer
+            If List.Contains(sheet) Then Return List.IndexOf(sheet)
             sheet.Owner = _owner
             Dim i As Integer = List.Add(sheet)
             _owner.Invalidate()

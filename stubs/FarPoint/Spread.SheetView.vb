@@ -218,6 +218,7 @@ Namespace FarPoint.Win.Spread
             For Each k As Long In gone
                 _cellMap.Remove(k)
             Next
+            Touch()
             For Each i As Integer In _rowMap.Keys.Where(Function(x) x >= rows).ToList()
                 _rowMap.Remove(i)
             Next
@@ -241,19 +242,39 @@ Namespace FarPoint.Win.Spread
         End Property
 
         Public Function GetLastNonEmptyRow(ByVal flags As NonEmptyItemFlag) As Integer
-            Dim last As Integer = -1
-            For Each kv As KeyValuePair(Of Long, CellData) In _cellMap
-                If HasContent(kv.Value, flags) Then last = Math.Max(last, RowOf(kv.Key))
-            Next
-            Return last
+            Return LastNonEmpty(flags)(0)
         End Function
 
         Public Function GetLastNonEmptyColumn(ByVal flags As NonEmptyItemFlag) As Integer
-            Dim last As Integer = -1
+            Return LastNonEmpty(flags)(1)
+        End Function
+
+        ''' <summary>Counts every change to the cells, so the last non-empty row and column are found once per change.</summary>
+        Private _version As Integer
+        Private ReadOnly _lastCache As New Dictionary(Of NonEmptyItemFlag, Integer())
+        Private _lastCacheVersion As Integer = -1
+
+        Friend Sub Touch()
+            _version += 1
+        End Sub
+
+        Private Function LastNonEmpty(ByVal flags As NonEmptyItemFlag) As Integer()
+            If _lastCacheVersion <> _version Then
+                _lastCache.Clear()
+                _lastCacheVersion = _version
+            End If
+            Dim found As Integer() = Nothing
+            If _lastCache.TryGetValue(flags, found) Then Return found
+            Dim lastRow As Integer = -1, lastCol As Integer = -1
             For Each kv As KeyValuePair(Of Long, CellData) In _cellMap
-                If HasContent(kv.Value, flags) Then last = Math.Max(last, ColOf(kv.Key))
+                If HasContent(kv.Value, flags) Then
+                    lastRow = Math.Max(lastRow, RowOf(kv.Key))
+                    lastCol = Math.Max(lastCol, ColOf(kv.Key))
+                End If
             Next
-            Return last
+            found = New Integer() {lastRow, lastCol}
+            _lastCache(flags) = found
+            Return found
         End Function
 
         Private Shared Function HasContent(ByVal d As CellData, ByVal flags As NonEmptyItemFlag) As Boolean
@@ -266,7 +287,7 @@ Namespace FarPoint.Win.Spread
 
 #Region "Cell storage"
         Private Shared Function KeyOf(ByVal row As Integer, ByVal column As Integer) As Long
-            Return (CLng(row) << 32) Or CLng(CUInt(column))
+            Return (CLng(row) << 32) Or (CLng(column) And &HFFFFFFFFL)
         End Function
 
         Private Shared Function RowOf(ByVal key As Long) As Integer
@@ -278,12 +299,15 @@ Namespace FarPoint.Win.Spread
         End Function
 
         Friend Function PeekCell(ByVal row As Integer, ByVal column As Integer) As CellData
+            If row < 0 OrElse column < 0 Then Return Nothing
             Dim d As CellData = Nothing
             _cellMap.TryGetValue(KeyOf(row, column), d)
             Return d
         End Function
 
         Friend Function EnsureCell(ByVal row As Integer, ByVal column As Integer) As CellData
+            If row < 0 OrElse column < 0 Then Throw New ArgumentOutOfRangeException(If(row < 0, "row", "column"))
+            Touch()
             Dim k As Long = KeyOf(row, column)
             Dim d As CellData = Nothing
             If Not _cellMap.TryGetValue(k, d) Then
@@ -294,6 +318,7 @@ Namespace FarPoint.Win.Spread
         End Function
 
         Friend Sub DropIfEmpty(ByVal row As Integer, ByVal column As Integer)
+            Touch()
             Dim k As Long = KeyOf(row, column)
             Dim d As CellData = Nothing
             If _cellMap.TryGetValue(k, d) AndAlso d.IsEmpty() Then _cellMap.Remove(k)
@@ -449,11 +474,13 @@ Namespace FarPoint.Win.Spread
             For Each k As Long In gone
                 _cellMap.Remove(k)
             Next
+            Touch()
             RaiseCellChanged(row, column, rowCount, columnCount)
         End Sub
 
         Public Sub Reset()
             _cellMap.Clear()
+            Touch()
             _columnMap.Clear()
             _rowMap.Clear()
             SelectionModel.ClearSelection()
@@ -518,6 +545,11 @@ Namespace FarPoint.Win.Spread
         End Function
 
         Public Function GetPreferredRowHeight(ByVal row As Integer) As Single
+            Return GetPreferredRowHeight(row, False)
+        End Function
+
+        ''' <summary>Height that fits the tallest font of the row (the row header's text is measured unless ignoreHeaders).</summary>
+        Public Function GetPreferredRowHeight(ByVal row As Integer, ByVal ignoreHeaders As Boolean) As Single
             Dim f As Font = Font()
             Dim tallest As Single = f.GetHeight() + 4
             For Each kv As KeyValuePair(Of Long, CellData) In _cellMap
@@ -597,6 +629,7 @@ Namespace FarPoint.Win.Spread
                 result(If(byRow, KeyOf(i, c), KeyOf(r, i))) = kv.Value
             Next
             _cellMap = result
+            Touch()
         End Sub
 
         Public Sub AddRows(ByVal row As Integer, ByVal count As Integer)
@@ -668,6 +701,7 @@ Namespace FarPoint.Win.Spread
                 result(kv.Key) = kv.Value
             Next
             _cellMap = result
+            Touch()
             RaiseCellChanged(row, 0, count, _columnCount)
             Return True
         End Function
@@ -842,7 +876,7 @@ Namespace FarPoint.Win.Spread
                     Dim v As Object = ct.ParseText(block(r)(c))
                     If v Is Nothing Then
                         Dim d As CellData = PeekCell(row + r, column + c)
-                        If d IsNot Nothing Then d.Value = Nothing : : DropIfEmpty(row + r, column + c)
+                        If d IsNot Nothing Then d.Value = Nothing : DropIfEmpty(row + r, column + c)
                     Else
                         Dim d As CellData = EnsureCell(row + r, column + c)
                         d.Value = v
@@ -1024,7 +1058,7 @@ Namespace FarPoint.Win.Spread
         End Property
 
         Private Shared Function KeyOf(ByVal row As Integer, ByVal column As Integer) As Long
-            Return (CLng(row) << 32) Or CLng(CUInt(column))
+            Return (CLng(row) << 32) Or (CLng(column) And &HFFFFFFFFL)
         End Function
 
         Friend Function GetValue(ByVal row As Integer, ByVal column As Integer) As Object
