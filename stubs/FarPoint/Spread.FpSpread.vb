@@ -61,7 +61,6 @@ Namespace FarPoint.Win.Spread
         Implements ISupportInitialize
 
         Private Const HeaderRowHeight As Integer = 20
-        Private Const RowHeaderWidth As Integer = 40
 
         Private _activeSheetIndex As Integer
         Private _topRow As Integer
@@ -109,6 +108,7 @@ Namespace FarPoint.Win.Spread
             _editor.BorderStyle = BorderStyle.None
             AddHandler _editor.KeyDown, AddressOf OnEditorKeyDown
             AddHandler _editor.TextChanged, AddressOf OnEditorTextChanged
+            AddHandler _editor.Leave, Sub(sender, e) StopCellEditing()
             _vScroll.Dock = DockStyle.Right
             _hScroll.Dock = DockStyle.Bottom
             AddHandler _vScroll.Scroll, AddressOf OnVScroll
@@ -935,7 +935,7 @@ Namespace FarPoint.Win.Spread
             Dim r As Integer = s.ActiveRowIndex, c As Integer = s.ActiveColumnIndex
             Select Case e.KeyCode
                 Case Keys.Up : r -= 1
-                Case Keys.Down, Keys.Enter : r += If(e.KeyCode = Keys.Enter AndAlso e.Shift, -2, 1) : If e.KeyCode = Keys.Enter Then extend = False
+                Case Keys.Down, Keys.Enter : r += If(e.KeyCode = Keys.Enter AndAlso e.Shift, -1, 1) : If e.KeyCode = Keys.Enter Then extend = False
                 Case Keys.Left : c -= 1
                 Case Keys.Right : c += 1
                 Case Keys.Tab : c += If(e.Shift, -1, 1) : extend = False
