@@ -710,7 +710,9 @@ Namespace FarPoint.Win.Spread
                     Dim c As Integer = _leftColumn
                     Do While c < s.ColumnCount AndAlso x < area.Right
                         Dim w As Integer = ColumnPixelWidth(c)
-                        If w > 0 Then renderer.PaintHeader(g, New Rectangle(x, band * bandHeight, w, bandHeight), a, s.ColumnHeader.GetText(band, c), s.SelectionModel.IsAnyCellInColumnSelected(c))
+                        Dim own As CellData = s.ColumnHeader.PeekCell(band, c)
+                        Dim cellRenderer As CellType.ColumnHeaderRenderer = If(If(own Is Nothing, Nothing, TryCast(own.Renderer, CellType.ColumnHeaderRenderer)), renderer)
+                        If w > 0 Then cellRenderer.PaintHeader(g, New Rectangle(x, band * bandHeight, w, bandHeight), a, s.ColumnHeader.GetText(band, c), s.SelectionModel.IsAnyCellInColumnSelected(c))
                         x += w
                         c += 1
                     Loop
@@ -725,7 +727,9 @@ Namespace FarPoint.Win.Spread
                     Dim r As Integer = _topRow
                     Do While r < s.RowCount AndAlso y < area.Bottom
                         Dim h As Integer = RowPixelHeight(r)
-                        If h > 0 Then renderer.PaintHeader(g, New Rectangle(bx, y, bw, h), a, s.RowHeader.GetText(r, band), s.SelectionModel.IsAnyCellInRowSelected(r))
+                        Dim own As CellData = s.RowHeader.PeekCell(r, band)
+                        Dim cellRenderer As CellType.ColumnHeaderRenderer = If(If(own Is Nothing, Nothing, TryCast(own.Renderer, CellType.ColumnHeaderRenderer)), renderer)
+                        If h > 0 Then cellRenderer.PaintHeader(g, New Rectangle(bx, y, bw, h), a, s.RowHeader.GetText(r, band), s.SelectionModel.IsAnyCellInRowSelected(r))
                         y += h
                         r += 1
                     Loop

@@ -999,7 +999,7 @@ Namespace FarPoint.Win.Spread
         Private ReadOnly _sheet As SheetView
         Friend ReadOnly IsColumnHeader As Boolean
         Private _labels As New Dictionary(Of Long, String)
-        Private _values As New Dictionary(Of Long, Object)
+        Private _cellData As New Dictionary(Of Long, CellData)
         Private _count As Integer = 1
         Friend ReadOnly Lines As New Dictionary(Of Integer, LineData)
 
@@ -1061,19 +1061,31 @@ Namespace FarPoint.Win.Spread
             Return (CLng(row) << 32) Or (CLng(column) And &HFFFFFFFFL)
         End Function
 
+        ''' <summary>What a header cell holds: its label value, renderer, note, tag and format.</summary>
+        Friend Function PeekCell(ByVal row As Integer, ByVal column As Integer) As CellData
+            Dim d As CellData = Nothing
+            _cellData.TryGetValue(KeyOf(row, column), d)
+            Return d
+        End Function
+
+        Friend Function EnsureCell(ByVal row As Integer, ByVal column As Integer) As CellData
+            Dim k As Long = KeyOf(row, column)
+            Dim d As CellData = Nothing
+            If Not _cellData.TryGetValue(k, d) Then
+                d = New CellData()
+                _cellData(k) = d
+            End If
+            _sheet.Invalidate()
+            Return d
+        End Function
+
         Friend Function GetValue(ByVal row As Integer, ByVal column As Integer) As Object
-            Dim v As Object = Nothing
-            _values.TryGetValue(KeyOf(row, column), v)
-            Return v
+            Dim d As CellData = PeekCell(row, column)
+            Return If(d Is Nothing, Nothing, d.Value)
         End Function
 
         Friend Sub SetValue(ByVal row As Integer, ByVal column As Integer, ByVal value As Object)
-            If value Is Nothing Then
-                _values.Remove(KeyOf(row, column))
-            Else
-                _values(KeyOf(row, column)) = value
-            End If
-            _sheet.Invalidate()
+            EnsureCell(row, column).Value = value
         End Sub
 
         ''' <summary>The label shown: the text set for the cell, else the automatic letters or numbers.</summary>
@@ -1124,8 +1136,8 @@ Namespace FarPoint.Win.Spread
         End Sub
 
         Friend Sub ShiftLines(ByVal index As Integer, ByVal shift As Integer)
-            Dim result As New Dictionary(Of Long, Object)
-            For Each kv As KeyValuePair(Of Long, Object) In _values
+            Dim result As New Dictionary(Of Long, CellData)
+            For Each kv As KeyValuePair(Of Long, CellData) In _cellData
                 Dim r As Integer = CInt(kv.Key >> 32), c As Integer = CInt(kv.Key And &HFFFFFFFFL)
                 Dim i As Integer = If(IsColumnHeader, c, r)
                 If i >= index Then
@@ -1134,11 +1146,11 @@ Namespace FarPoint.Win.Spread
                 End If
                 result(If(IsColumnHeader, KeyOf(r, i), KeyOf(i, c))) = kv.Value
             Next
-            _values = result
+            _cellData = result
         End Sub
 
         Friend Sub Clear()
-            _values.Clear()
+            _cellData.Clear()
         End Sub
     End Class
 
@@ -1201,17 +1213,123 @@ Namespace FarPoint.Win.Spread
             End Set
         End Property
 
+        Private Sub ForEachCell(ByVal act As Action(Of CellData))
+            For r As Integer = _row To _row2
+                For c As Integer = _column To _column2
+                    act(_header.EnsureCell(r, c))
+                Next
+            Next
+        End Sub
+
         Public Property Note As String
+            Get
+                Dim d As CellData = _header.PeekCell(_row, _column)
+                Return If(d Is Nothing, Nothing, d.Note)
+            End Get
+            Set(ByVal v As String)
+                ForEachCell(Sub(d) d.Note = v)
+            End Set
+        End Property
+
         Public Property Tag As Object
+            Get
+                Dim d As CellData = _header.PeekCell(_row, _column)
+                Return If(d Is Nothing, Nothing, d.Tag)
+            End Get
+            Set(ByVal v As Object)
+                ForEachCell(Sub(d) d.Tag = v)
+            End Set
+        End Property
+
         Public Property BackColor As Color
+            Get
+                Dim d As CellData = _header.PeekCell(_row, _column)
+                Return If(d Is Nothing, Color.Empty, d.BackColor)
+            End Get
+            Set(ByVal v As Color)
+                ForEachCell(Sub(d) d.BackColor = v)
+            End Set
+        End Property
+
         Public Property ForeColor As Color
+            Get
+                Dim d As CellData = _header.PeekCell(_row, _column)
+                Return If(d Is Nothing, Color.Empty, d.ForeColor)
+            End Get
+            Set(ByVal v As Color)
+                ForEachCell(Sub(d) d.ForeColor = v)
+            End Set
+        End Property
+
         Public Property Font As Font
-        Public Property HorizontalAlignment As CellHorizontalAlignment
-        Public Property VerticalAlignment As CellVerticalAlignment
+            Get
+                Dim d As CellData = _header.PeekCell(_row, _column)
+                Return If(d Is Nothing, Nothing, d.Font)
+            End Get
+            Set(ByVal v As Font)
+                ForEachCell(Sub(d) d.Font = v)
+            End Set
+        End Property
+
         Public Property Renderer As Object
+            Get
+                Dim d As CellData = _header.PeekCell(_row, _column)
+                Return If(d Is Nothing, Nothing, d.Renderer)
+            End Get
+            Set(ByVal v As Object)
+                ForEachCell(Sub(d) d.Renderer = v)
+            End Set
+        End Property
+
         Public Property CellType As CellType.BaseCellType
-        Public Property ColumnSpan As Integer = 1
-        Public Property RowSpan As Integer = 1
+            Get
+                Dim d As CellData = _header.PeekCell(_row, _column)
+                Return If(d Is Nothing, Nothing, d.CellType)
+            End Get
+            Set(ByVal v As CellType.BaseCellType)
+                ForEachCell(Sub(d) d.CellType = v)
+            End Set
+        End Property
+
+        Public Property ColumnSpan As Integer
+            Get
+                Dim d As CellData = _header.PeekCell(_row, _column)
+                Return If(d Is Nothing, 1, d.ColumnSpan)
+            End Get
+            Set(ByVal v As Integer)
+                ForEachCell(Sub(d) d.ColumnSpan = v)
+            End Set
+        End Property
+
+        Public Property RowSpan As Integer
+            Get
+                Dim d As CellData = _header.PeekCell(_row, _column)
+                Return If(d Is Nothing, 1, d.RowSpan)
+            End Get
+            Set(ByVal v As Integer)
+                ForEachCell(Sub(d) d.RowSpan = v)
+            End Set
+        End Property
+
+        Public Property HorizontalAlignment As CellHorizontalAlignment
+            Get
+                Dim d As CellData = _header.PeekCell(_row, _column)
+                Return If(d Is Nothing OrElse Not d.HAlign.HasValue, CellHorizontalAlignment.General, d.HAlign.Value)
+            End Get
+            Set(ByVal v As CellHorizontalAlignment)
+                ForEachCell(Sub(d) d.HAlign = v)
+            End Set
+        End Property
+
+        Public Property VerticalAlignment As CellVerticalAlignment
+            Get
+                Dim d As CellData = _header.PeekCell(_row, _column)
+                Return If(d Is Nothing OrElse Not d.VAlign.HasValue, CellVerticalAlignment.General, d.VAlign.Value)
+            End Get
+            Set(ByVal v As CellVerticalAlignment)
+                ForEachCell(Sub(d) d.VAlign = v)
+            End Set
+        End Property
     End Class
 
 End Namespace
