@@ -1002,8 +1002,10 @@ Namespace FarPoint.Win.Spread
                 RaiseEvent LeaveCell(Me, leave)
                 If leave.Cancel Then Return
             End If
+            Dim moved As Boolean = row <> s.ActiveRowIndex OrElse column <> s.ActiveColumnIndex
             s.SetActiveCell(row, column, clearSelection)
             ShowActiveCell(VerticalPosition.Nearest, HorizontalPosition.Nearest)
+            If moved Then RaiseEvent EnterCell(Me, New EnterCellEventArgs(New SpreadView(Me), row, column))
         End Sub
 
         Private Sub ExtendSelectionTo(ByVal row As Integer, ByVal column As Integer)
@@ -1014,11 +1016,9 @@ Namespace FarPoint.Win.Spread
             Invalidate()
         End Sub
 
-        ''' <summary>Called by the active sheet when its active cell moves.</summary>
+        ''' <summary>Called by the active sheet when its active cell moves: an open edit is ended.</summary>
         Friend Sub OnActiveCellMoved()
-            Dim s As SheetView = Sheet()
             If _editing Then StopCellEditing()
-            RaiseEvent EnterCell(Me, New EnterCellEventArgs(New SpreadView(Me), s.ActiveRowIndex, s.ActiveColumnIndex))
         End Sub
 #End Region
 
