@@ -145,7 +145,6 @@ Namespace FarPoint.Win.Spread.CellType
         Public Property Multiline As Boolean
         Public Property WordWrap As Boolean
         Public Property [ReadOnly] As Boolean
-        Public Property CharacterCasing As CharacterCasing = CharacterCasing.Normal
 
         Friend Overrides Function ParseText(ByVal text As String) As Object
             If text Is Nothing OrElse text.Length = 0 Then Return Nothing
@@ -162,7 +161,6 @@ Namespace FarPoint.Win.Spread.CellType
         Public Property ShadowSize As Integer = 1
         Public Property TextOrientation As FarPoint.Win.TextOrientation = FarPoint.Win.TextOrientation.TextHorizontal
         Public Property Picture As Image
-        Public Property ButtonColor As Color = SystemColors.Control
 
         Public Overrides Sub PaintCell(ByVal g As Graphics, ByVal r As Rectangle, ByVal appearance As FarPoint.Win.Spread.Appearance,
                                        ByVal value As Object, ByVal isSelected As Boolean, ByVal isLocked As Boolean, ByVal zoomFactor As Single)
@@ -236,7 +234,6 @@ Namespace FarPoint.Win.Spread.CellType
 
         Public Property Items As String() = New String() {}
         Public Property Editable As Boolean
-        Public Property MaxDrop As Integer = 8
         Public Property EditorValue As EditorValue = EditorValue.String
 
         Friend Overrides Function FormatValue(ByVal value As Object) As String
@@ -284,9 +281,7 @@ Namespace FarPoint.Win.Spread.CellType
         Public Property ActiveBackgroundColor As Color
         Public Property NormalBackgroundColor As Color
         Public Property SelectedBackgroundColor As Color
-        Public Property ActiveForeColor As Color
         Public Property NormalForeColor As Color
-        Public Property SelectedForeColor As Color
         Public Property GridLineColor As Color
         Public Property NormalGridLineColor As Color
         Public Property SelectedGridLineColor As Color

@@ -81,22 +81,16 @@ Namespace FarPoint.Win.Spread
         Private _preferredWidth As Integer = -1
 
         Public Event EnterCell As EnterCellEventHandler
-        Public Event LeaveCell As LeaveCellEventHandler
         Public Event Change As SheetViewEventHandler
         Public Event EditModeOn As EventHandler
         Public Event EditModeOff As EventHandler
         Public Event EditChange As EditorNotifyEventHandler
-        Public Event EditError As EventHandler
-        Public Event CellClick As CellClickEventHandler
-        Public Event CellDoubleClick As CellClickEventHandler
         Public Event LeftChange As LeftChangeEventHandler
-        Public Event TopChange As TopChangeEventHandler
         Public Event ColumnWidthChanging As ColumnWidthChangingEventHandler
         Public Event ColumnWidthChanged As ColumnWidthChangedEventHandler
         Public Event ColumnViewportWidthChanged As ColumnViewportWidthChangedEventHandler
         Public Event ScrollTipFetch As ScrollTipFetchEventHandler
         Public Event DragDropBlock As DragDropBlockEventHandler
-        Public Event SelectionChanged As EventHandler
         Public Event UserZooming As ZoomEventHandler
 
         Public Sub New()
@@ -136,8 +130,6 @@ Namespace FarPoint.Win.Spread
         Public Property AllowCellOverflow As Boolean
         Public Property AllowDragDrop As Boolean
         Public Property AllowDragFill As Boolean
-        Public Property AllowColumnMove As Boolean
-        Public Property AllowRowMove As Boolean
         Public Property AutoAdvance As Boolean
         Public Property AutoClipboard As Boolean = True
         Public Property AutoSizeMode As AutoSizeMode
@@ -151,7 +143,6 @@ Namespace FarPoint.Win.Spread
         Public Property DragFillDataOnly As Boolean
         Public Property EnableCrossSheetReference As Boolean
         Public Property EnableDragFillMenu As Boolean
-        Public Property EditModePermanent As Boolean
         Public Property EditModeReplace As Boolean
         Public Property RangeDragFillMode As DragFillMode
         Public Property RetainSelectionBlock As Boolean = True
@@ -161,7 +152,6 @@ Namespace FarPoint.Win.Spread
         Public Property ScrollTipPolicy As ScrollTipPolicy
         Public Property SelectionBlockOptions As SelectionBlockOptions = SelectionBlockOptions.Cells Or SelectionBlockOptions.Rows Or SelectionBlockOptions.Columns Or SelectionBlockOptions.Sheet
         Public Property SuspendAnimations As Boolean
-        Public Property TabStripPolicy As Integer
         Public Property FocusRenderer As FocusIndicatorRenderer
         Public Property InterfaceRenderer As Object
         Public Property DefaultSkin As SpreadSkin
@@ -267,17 +257,9 @@ Namespace FarPoint.Win.Spread
             Return _inputMaps(mode)
         End Function
 
-        Public Sub SetInputMap(ByVal mode As InputMapMode, ByVal map As InputMap)
-            _inputMaps(mode) = If(map, New InputMap())
-        End Sub
-
         Public Function GetActionMap() As ActionMap
             Return _actionMap
         End Function
-
-        Public Sub SetActionMap(ByVal map As ActionMap)
-            _actionMap = If(map, New ActionMap())
-        End Sub
 
         Public Sub SetCursor(ByVal type As CursorType, ByVal cursor As Cursor)
             If cursor Is Nothing Then
@@ -305,13 +287,13 @@ Namespace FarPoint.Win.Spread
 
         Private Function ColumnHeaderHeight() As Integer
             Dim s As SheetView = Sheet()
-            If s Is Nothing OrElse Not s.ColumnHeader.Visible OrElse Not s.ColumnHeaderVisible Then Return 0
+            If s Is Nothing OrElse Not s.ColumnHeader.Visible Then Return 0
             Return Zoomed(HeaderRowHeight) * Math.Max(1, s.ColumnHeader.BandCount)
         End Function
 
         Private Function RowHeaderTotalWidth() As Integer
             Dim s As SheetView = Sheet()
-            If s Is Nothing OrElse Not s.RowHeader.Visible OrElse Not s.RowHeaderVisible Then Return 0
+            If s Is Nothing OrElse Not s.RowHeader.Visible Then Return 0
             Dim w As Integer = 0
             For i As Integer = 0 To Math.Max(1, s.RowHeader.BandCount) - 1
                 w += Zoomed(s.RowHeader.Columns(i).Width)
@@ -442,7 +424,6 @@ Namespace FarPoint.Win.Spread
             SyncScrollBars()
             PositionEditor()
             Invalidate()
-            RaiseEvent TopChange(Me, New TopChangeEventArgs(rowViewportIndex, old, row))
         End Sub
 
         ''' <summary>Column viewports share one left column in this grid; their count is kept for the callers.</summary>
@@ -488,10 +469,6 @@ Namespace FarPoint.Win.Spread
                 type = HitTestType.Viewport
             End If
             Return New HitTestInformation(type, New HeaderHitTestInformation(row, column, edge >= 0, edge))
-        End Function
-
-        Public Function GetRowViewportCount() As Integer
-            Return 1
         End Function
 
         Public Function GetViewportRectangle(ByVal rowViewportIndex As Integer, ByVal columnViewportIndex As Integer) As Rectangle
@@ -772,9 +749,6 @@ Namespace FarPoint.Win.Spread
             HitTestCell(e.Location, row, column)
             If row = -2 OrElse column = -2 Then Return
             StopCellEditing()
-            Dim args As New CellClickEventArgs(New SpreadView(Me), row, column, e.X, e.Y, e.Button, row = -1, column = -1)
-            RaiseEvent CellClick(Me, args)
-            If args.Cancel Then Return
             If e.Button <> MouseButtons.Left AndAlso s.IsSelected(row, column) Then Return
             If row = -1 AndAlso column = -1 Then
                 If (SelectionBlockOptions And SelectionBlockOptions.Sheet) <> 0 Then
@@ -800,7 +774,6 @@ Namespace FarPoint.Win.Spread
                 _dragAnchorRow = row
                 _dragAnchorColumn = column
             End If
-            RaiseEvent SelectionChanged(Me, EventArgs.Empty)
         End Sub
 
         Protected Overrides Sub OnMouseMove(ByVal e As MouseEventArgs)
@@ -855,9 +828,7 @@ Namespace FarPoint.Win.Spread
             Dim row, column As Integer
             HitTestCell(e.Location, row, column)
             If row = -2 OrElse column = -2 Then Return
-            Dim args As New CellClickEventArgs(New SpreadView(Me), row, column, e.X, e.Y, e.Button, row = -1, column = -1)
-            RaiseEvent CellDoubleClick(Me, args)
-            If Not args.Cancel AndAlso row >= 0 AndAlso column >= 0 Then StartCellEditing(Nothing, False)
+            If row >= 0 AndAlso column >= 0 Then StartCellEditing(Nothing, False)
         End Sub
 
         Protected Overrides Sub OnMouseWheel(ByVal e As MouseEventArgs)
@@ -997,11 +968,6 @@ Namespace FarPoint.Win.Spread
             Dim s As SheetView = Sheet()
             row = Math.Max(0, Math.Min(row, s.RowCount - 1))
             column = Math.Max(0, Math.Min(column, s.ColumnCount - 1))
-            If row <> s.ActiveRowIndex OrElse column <> s.ActiveColumnIndex Then
-                Dim leave As New LeaveCellEventArgs(New SpreadView(Me), s.ActiveRowIndex, s.ActiveColumnIndex, row, column)
-                RaiseEvent LeaveCell(Me, leave)
-                If leave.Cancel Then Return
-            End If
             Dim moved As Boolean = row <> s.ActiveRowIndex OrElse column <> s.ActiveColumnIndex
             s.SetActiveCell(row, column, clearSelection)
             ShowActiveCell(VerticalPosition.Nearest, HorizontalPosition.Nearest)
@@ -1159,8 +1125,7 @@ Namespace FarPoint.Win.Spread
             If sheet Is Nothing Then Return
             Dim info As PrintInfo = If(sheet.PrintInfo, New PrintInfo())
             Using doc As New PrintDocument()
-                doc.DocumentName = If(String.IsNullOrEmpty(info.JobName), sheet.SheetName, info.JobName)
-                If Not String.IsNullOrEmpty(info.Printer) Then doc.PrinterSettings.PrinterName = info.Printer
+                doc.DocumentName = sheet.SheetName
                 doc.DefaultPageSettings.Landscape = info.Orientation = PrintOrientation.Landscape
                 If info.PaperSize IsNot Nothing Then doc.DefaultPageSettings.PaperSize = info.PaperSize
                 doc.DefaultPageSettings.Margins = New Margins(info.Margin.Left, info.Margin.Right, info.Margin.Top, info.Margin.Bottom)

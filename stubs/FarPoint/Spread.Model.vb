@@ -38,10 +38,6 @@ Namespace FarPoint.Win.Spread.Model
             Return Me.Column = -1 OrElse (column >= Me.Column AndAlso column < Me.Column + ColumnCount)
         End Function
 
-        Public Function IntersectRow(ByVal row As Integer) As Boolean
-            Return Me.Row = -1 OrElse (row >= Me.Row AndAlso row < Me.Row + RowCount)
-        End Function
-
         Public Overrides Function ToString() As String
             Return String.Format("CellRange(Row={0}, Column={1}, RowCount={2}, ColumnCount={3})", Row, Column, RowCount, ColumnCount)
         End Function
@@ -84,10 +80,6 @@ Namespace FarPoint.Win.Spread.Model
 
         Public Property SelectionPolicy As SelectionPolicy = SelectionPolicy.MultiRange
         Public Property SelectionUnit As SelectionUnit = SelectionUnit.Cell
-        Public Property AnchorRow As Integer
-        Public Property AnchorColumn As Integer
-        Public Property LeadRow As Integer
-        Public Property LeadColumn As Integer
 
         Public Sub ClearSelection()
             _ranges.Clear()
@@ -97,8 +89,6 @@ Namespace FarPoint.Win.Spread.Model
         Public Sub AddSelection(ByVal row As Integer, ByVal column As Integer, ByVal rowCount As Integer, ByVal columnCount As Integer)
             If SelectionPolicy <> SelectionPolicy.MultiRange Then _ranges.Clear()
             _ranges.Add(New CellRange(row, column, rowCount, columnCount))
-            AnchorRow = row
-            AnchorColumn = column
             RaiseEvent Changed(Me, EventArgs.Empty)
         End Sub
 

@@ -84,8 +84,6 @@ Namespace FarPoint.Win.Spread
         Friend Owner As FpSpread
 
         Public Event CellChanged As SheetViewEventHandler
-        Public Event RowChanged As EventHandler
-        Public Event ColumnChanged As EventHandler
 
         Public Sub New()
             ColumnHeader = New SheetHeader(Me, True)
@@ -111,17 +109,12 @@ Namespace FarPoint.Win.Spread
         Public Property ReferenceStyle As ReferenceStyle = ReferenceStyle.A1
         Public Property AutoCalculation As Boolean = True
         Public Property AutoUpdateNotes As Boolean
-        Public Property AutoGenerateColumns As Boolean
         Public Property GrayAreaBackColor As Color = SystemColors.ControlDark
         Public Property GridLineColor As Color = Color.FromArgb(208, 215, 229)
         Public Property SelectionBackColor As Color
-        Public Property LockBackColor As Color
-        Public Property LockForeColor As Color
         Public Property Tag As Object
         Public Property FrozenRowCount As Integer
         Public Property FrozenColumnCount As Integer
-        Public Property RowHeaderVisible As Boolean = True
-        Public Property ColumnHeaderVisible As Boolean = True
         Public Property PrintInfo As New PrintInfo()
         Public ReadOnly Property DefaultStyle As New StyleInfo()
         Public ReadOnly Property SheetCornerStyle As New StyleInfo()
@@ -449,11 +442,6 @@ Namespace FarPoint.Win.Spread
             End If
         End Sub
 
-        Public Function IsBlankCell(ByVal row As Integer, ByVal column As Integer) As Boolean
-            Dim v As Object = GetValue(row, column)
-            Return v Is Nothing OrElse (TypeOf v Is String AndAlso CStr(v).Length = 0)
-        End Function
-
         ''' <summary>Clears a block of cells: values only (dataOnly) or everything the cells hold.</summary>
         Public Sub ClearRange(ByVal row As Integer, ByVal column As Integer, ByVal rowCount As Integer, ByVal columnCount As Integer, ByVal dataOnly As Boolean)
             If row = -1 Then row = 0 : rowCount = _rowCount
@@ -754,18 +742,6 @@ Namespace FarPoint.Win.Spread
             End Get
         End Property
 
-        Public ReadOnly Property ActiveRow As Row
-            Get
-                Return Rows(_activeRow)
-            End Get
-        End Property
-
-        Public ReadOnly Property ActiveColumn As Column
-            Get
-                Return Columns(_activeColumn)
-            End Get
-        End Property
-
         Public Sub SetActiveCell(ByVal row As Integer, ByVal column As Integer)
             SetActiveCell(row, column, True)
         End Sub
@@ -838,21 +814,6 @@ Namespace FarPoint.Win.Spread
             Return sb.ToString()
         End Function
 
-        Public Function GetClipValue(ByVal row As Integer, ByVal column As Integer, ByVal rowCount As Integer, ByVal columnCount As Integer) As String
-            If row = -1 Then row = 0 : rowCount = NonEmptyRowCount
-            If column = -1 Then column = 0 : columnCount = NonEmptyColumnCount
-            Dim sb As New Text.StringBuilder()
-            For r As Integer = row To row + rowCount - 1
-                For c As Integer = column To column + columnCount - 1
-                    If c > column Then sb.Append(ControlChars.Tab)
-                    Dim v As Object = GetValue(r, c)
-                    If v IsNot Nothing Then sb.Append(Convert.ToString(v, CultureInfo.InvariantCulture))
-                Next
-                sb.Append(ControlChars.CrLf)
-            Next
-            Return sb.ToString()
-        End Function
-
         Friend Shared Function SplitClip(ByVal text As String) As String()()
             If text Is Nothing Then Return New String()() {}
             Dim lines As String() = text.Replace(ControlChars.CrLf, ControlChars.Lf).Split(ControlChars.Lf)
@@ -888,10 +849,6 @@ Namespace FarPoint.Win.Spread
             RaiseCellChanged(row, column, rowCount, columnCount)
         End Sub
 
-        Public Sub SetClipValue(ByVal row As Integer, ByVal column As Integer, ByVal rowCount As Integer, ByVal columnCount As Integer, ByVal text As String)
-            SetClip(row, column, rowCount, columnCount, text)
-        End Sub
-
         Public Sub ClipboardCopy()
             ClipboardCopy(SelectedOrActiveRange())
         End Sub
@@ -902,12 +859,6 @@ Namespace FarPoint.Win.Spread
                 Clipboard.SetText(If(text.Length = 0, " ", text))
             Catch ex As Exception
             End Try
-        End Sub
-
-        Public Sub ClipboardCut()
-            Dim r As CellRange = SelectedOrActiveRange()
-            ClipboardCopy(r)
-            ClearRange(r.Row, r.Column, r.RowCount, r.ColumnCount, True)
         End Sub
 
         Public Sub ClipboardPaste()
@@ -1018,7 +969,6 @@ Namespace FarPoint.Win.Spread
 
         Public Property Visible As Boolean = True
         Public Property AutoText As HeaderAutoText = HeaderAutoText.Letters
-        Public Property AutoTextIndex As Integer = -1
         Public ReadOnly Property DefaultStyle As New StyleInfo()
         Public ReadOnly Property Cells As HeaderCells
         ''' <summary>Header rows (column header) or the sheet's rows (row header).</summary>

@@ -242,56 +242,6 @@ Namespace FarPoint.Win.Spread
 
     Public Delegate Sub EnterCellEventHandler(ByVal sender As Object, ByVal e As EnterCellEventArgs)
 
-    ''' <summary>The active cell is about to leave Row, Column for NewRow, NewColumn.</summary>
-    Public Class LeaveCellEventArgs
-        Inherits EventArgs
-
-        Public ReadOnly Property View As SpreadView
-        Public ReadOnly Property Row As Integer
-        Public ReadOnly Property Column As Integer
-        Public ReadOnly Property NewRow As Integer
-        Public ReadOnly Property NewColumn As Integer
-        Public Property Cancel As Boolean
-
-        Public Sub New(ByVal view As SpreadView, ByVal row As Integer, ByVal column As Integer, ByVal newRow As Integer, ByVal newColumn As Integer)
-            Me.View = view
-            Me.Row = row
-            Me.Column = column
-            Me.NewRow = newRow
-            Me.NewColumn = newColumn
-        End Sub
-    End Class
-
-    Public Delegate Sub LeaveCellEventHandler(ByVal sender As Object, ByVal e As LeaveCellEventArgs)
-
-    ''' <summary>A click on a cell or header.</summary>
-    Public Class CellClickEventArgs
-        Inherits EventArgs
-
-        Public ReadOnly Property View As SpreadView
-        Public ReadOnly Property Row As Integer
-        Public ReadOnly Property Column As Integer
-        Public ReadOnly Property X As Integer
-        Public ReadOnly Property Y As Integer
-        Public ReadOnly Property Button As MouseButtons
-        Public ReadOnly Property ColumnHeader As Boolean
-        Public ReadOnly Property RowHeader As Boolean
-        Public Property Cancel As Boolean
-
-        Public Sub New(ByVal view As SpreadView, ByVal row As Integer, ByVal column As Integer, ByVal x As Integer, ByVal y As Integer, ByVal button As MouseButtons, ByVal columnHeader As Boolean, ByVal rowHeader As Boolean)
-            Me.View = view
-            Me.Row = row
-            Me.Column = column
-            Me.X = x
-            Me.Y = y
-            Me.Button = button
-            Me.ColumnHeader = columnHeader
-            Me.RowHeader = rowHeader
-        End Sub
-    End Class
-
-    Public Delegate Sub CellClickEventHandler(ByVal sender As Object, ByVal e As CellClickEventArgs)
-
     ''' <summary>The editor of the cell Row, Column changed.</summary>
     Public Class EditorNotifyEventArgs
         Inherits EventArgs
@@ -327,23 +277,6 @@ Namespace FarPoint.Win.Spread
     End Class
 
     Public Delegate Sub LeftChangeEventHandler(ByVal sender As Object, ByVal e As LeftChangeEventArgs)
-
-    ''' <summary>The top row of a row viewport changed.</summary>
-    Public Class TopChangeEventArgs
-        Inherits EventArgs
-
-        Public ReadOnly Property RowViewportIndex As Integer
-        Public ReadOnly Property OldTop As Integer
-        Public ReadOnly Property NewTop As Integer
-
-        Public Sub New(ByVal rowViewportIndex As Integer, ByVal oldTop As Integer, ByVal newTop As Integer)
-            Me.RowViewportIndex = rowViewportIndex
-            Me.OldTop = oldTop
-            Me.NewTop = newTop
-        End Sub
-    End Class
-
-    Public Delegate Sub TopChangeEventHandler(ByVal sender As Object, ByVal e As TopChangeEventArgs)
 
     ''' <summary>The width of a column viewport changed.</summary>
     Public Class ColumnViewportWidthChangedEventArgs
@@ -441,16 +374,12 @@ Namespace FarPoint.Win.Spread
         Public ReadOnly Property ColumnBegin As Integer
         Public ReadOnly Property RowCount As Integer
         Public ReadOnly Property ColumnCount As Integer
-        Public ReadOnly Property RowDest As Integer
-        Public ReadOnly Property ColumnDest As Integer
 
-        Public Sub New(ByVal rowBegin As Integer, ByVal columnBegin As Integer, ByVal rowCount As Integer, ByVal columnCount As Integer, ByVal rowDest As Integer, ByVal columnDest As Integer)
+        Public Sub New(ByVal rowBegin As Integer, ByVal columnBegin As Integer, ByVal rowCount As Integer, ByVal columnCount As Integer)
             Me.RowBegin = rowBegin
             Me.ColumnBegin = columnBegin
             Me.RowCount = rowCount
             Me.ColumnCount = columnCount
-            Me.RowDest = rowDest
-            Me.ColumnDest = columnDest
         End Sub
     End Class
 
@@ -508,7 +437,7 @@ Namespace FarPoint.Win.Spread
         End Sub
     End Class
 
-    ''' <summary>A saved look of the grid, loaded from a stream and applied through FpSpread.Skin.</summary>
+    ''' <summary>A look of the grid (colours), applied through FpSpread.Skin.</summary>
     <Serializable>
     Public Class SpreadSkin
         Public Property Name As String = ""
@@ -518,37 +447,14 @@ Namespace FarPoint.Win.Spread
         Public Property HeaderForeColor As Color = SystemColors.ControlText
         Public Property SelectionBackColor As Color = SystemColors.Highlight
 
-        ''' <summary>Reads a skin: the stream's text lines "Name=value" set the colours this skin keeps.</summary>
+        ''' <summary>
+        ''' A skin for the grid. The skin file's own format is the maker's; this plain stand-in reads
+        ''' nothing from the stream and gives the default colours, which the grid paints with.
+        ''' </summary>
         Public Shared Function Load(ByVal stream As IO.Stream) As SpreadSkin
-            Dim skin As New SpreadSkin()
-            If stream Is Nothing Then Return skin
-            Try
-                Using reader As New IO.StreamReader(stream, Text.Encoding.UTF8, True, 1024, True)
-                    Do
-                        Dim line As String = reader.ReadLine()
-                        If line Is Nothing Then Exit Do
-                        Dim p As Integer = line.IndexOf("="c)
-                        If p <= 0 Then Continue Do
-                        Dim key As String = line.Substring(0, p).Trim()
-                        Dim value As String = line.Substring(p + 1).Trim()
-                        Select Case key
-                            Case "Name" : skin.Name = value
-                            Case "BackColor" : skin.BackColor = ColorTranslator.FromHtml(value)
-                            Case "GridLineColor" : skin.GridLineColor = ColorTranslator.FromHtml(value)
-                            Case "HeaderBackColor" : skin.HeaderBackColor = ColorTranslator.FromHtml(value)
-                            Case "HeaderForeColor" : skin.HeaderForeColor = ColorTranslator.FromHtml(value)
-                            Case "SelectionBackColor" : skin.SelectionBackColor = ColorTranslator.FromHtml(value)
-                        End Select
-                    Loop
-                End Using
-            Catch ex As Exception
-            End Try
-            Return skin
+            Return New SpreadSkin()
         End Function
 
-        Public Sub Apply(ByVal spread As FpSpread)
-            If spread IsNot Nothing Then spread.Skin = Me
-        End Sub
     End Class
 
     ''' <summary>Draws the active cell's frame.</summary>
@@ -594,8 +500,6 @@ Namespace FarPoint.Win.Spread
         Public Property BorderActiveColor As Color
         Public Property BorderColor As Color
         Public Property TrackBarBackColor As Color
-        Public Property ArrowHoveredColor As Color
-        Public Property ArrowSelectedColor As Color
     End Class
 
     ''' <summary>The buttons of a grid scroll bar, named by a comma-separated list.</summary>
@@ -888,7 +792,6 @@ Namespace FarPoint.Win.Spread
         Public Property ColEnd As Integer = -1
         Public Property RowStart As Integer = -1
         Public Property RowEnd As Integer = -1
-        Public Property PageStart As Integer = -1
         Public Property PageEnd As Integer = -1
         Public Property Header As String = ""
         Public Property Footer As String = ""
@@ -915,8 +818,6 @@ Namespace FarPoint.Win.Spread
         Public Property ZoomFactor As Single = 1.0F
         Public Property Margin As New PrintMargin()
         Public Property PaperSize As System.Drawing.Printing.PaperSize
-        Public Property JobName As String = ""
-        Public Property Printer As String = ""
     End Class
 #End Region
 
