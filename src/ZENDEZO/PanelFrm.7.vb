@@ -384,7 +384,7 @@ Partial Public NotInheritable Class PanelFrm
             Case 29  'checkbox with button
                 Checkbox1(VarNbr) = New RenlevoControls.CheckBoxNC
                 With Checkbox1(VarNbr)
-                    .Appearance = Appearance.Button
+                    .Appearance = System.Windows.Forms.Appearance.Button
                     .Font = GetAutoSaveCheckBox().Font
                     .ImageAlign = ContentAlignment.MiddleCenter
                     .TextAlign = ContentAlignment.MiddleCenter

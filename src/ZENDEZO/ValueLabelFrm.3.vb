@@ -53,7 +53,7 @@ Partial Public NotInheritable Class ValueLabelFrm
         Case EditMenuItem().Name
           DataSheet().ClipboardCopy()
         Case ViewMenuItem().Name
-          Dim ActionPaste As ClipboardPasteUndoAction = New ClipboardPasteUndoAction
+          Dim ActionPaste As FarPoint.Win.Spread.UndoRedo.ClipboardPasteUndoAction = New FarPoint.Win.Spread.UndoRedo.ClipboardPasteUndoAction
           Dim b As Boolean = DataSpread().UndoManager.PerformUndoAction(ActionPaste)
         Case ToolsMenuItem().Name
           Dim ActionPasteRange As PasteRangeUndoAction = New PasteRangeUndoAction
