@@ -1401,11 +1401,11 @@ Module ImageFactory
         RestoreFormSize(target, width, height, minWidth, minHeight, layoutValue, defaultValue)
     End Sub
 
-    Public Sub UpdateAutoScroll(ByVal target As Control)
+    Public Sub UpdateAutoScroll(ByVal target As ScrollableControl)
         If target IsNot Nothing Then target.AutoScroll = True
     End Sub
 
-    Public Sub FormResizePanelHScroll(ByVal target As Control)
+    Public Sub FormResizePanelHScroll(ByVal target As ScrollableControl)
         If target IsNot Nothing Then target.AutoScroll = True
     End Sub
 

@@ -58,6 +58,11 @@ Module SpecialFunctions
         Return System.Math.Max(a, b)
     End Function
 
+    ''' <summary>The largest of three values.</summary>
+    Public Function Add(ByVal a As Double, ByVal b As Double, ByVal c As Double) As Double
+        Return System.Math.Max(System.Math.Max(a, b), c)
+    End Function
+
     Public Function MaxOf(ByVal a As Double, ByVal b As Double) As Double
         Return System.Math.Max(a, b)
     End Function
@@ -135,6 +140,11 @@ Module SpecialFunctions
     ''' <summary>The smaller of a and b: CountCombinations(5, n) caps n at 5.</summary>
     Public Function CountCombinations(ByVal a As Double, ByVal b As Double) As Double
         Return System.Math.Min(a, b)
+    End Function
+
+    ''' <summary>The smallest of three values.</summary>
+    Public Function CountCombinations(ByVal a As Double, ByVal b As Double, ByVal c As Double) As Double
+        Return System.Math.Min(System.Math.Min(a, b), c)
     End Function
 
     Public Function MinValue(ByVal a As Double, ByVal b As Double) As Double
@@ -813,6 +823,23 @@ Module SpecialFunctions
         Else
             status = 1
         End If
+    End Sub
+
+    ''' <summary>The number value holds, 0 when it holds none.</summary>
+    Public Function ReadNumber(ByVal value As Object) As Double
+        Return ToDouble2(value)
+    End Function
+
+    Public Sub ParseDouble(ByVal value As Object, ByRef result As Double, ByRef status As Object)
+        ReadNumber(value, result, status)
+    End Sub
+
+    Public Sub ParseNumber(ByVal value As Object, ByRef result As Double, ByRef status As Object)
+        ReadNumber(value, result, status)
+    End Sub
+
+    Public Sub ConvertToDouble(ByVal value As Object, ByRef result As Double, ByRef status As Object)
+        ReadNumber(value, result, status)
     End Sub
 
     Public Sub ReadData(ByVal value As Object, ByRef result As Double, ByRef status As Object)
