@@ -195,8 +195,14 @@ Module TextBuilder
         InitializeRandom(seed, seedWasGenerated, errorText)
     End Sub
 
-    Public Sub SetStepDiff(ByRef seed As Double, ByRef seedWasGenerated As Object, ByRef errorText As String)
-        InitializeRandom(seed, seedWasGenerated, errorText)
+    ''' <summary>Takes stepSize as the step of the numerical derivatives; it must be above 0.</summary>
+    Public Sub SetStepDiff(ByVal stepSize As Double, ByRef stepDiff As Object, ByRef errorText As String)
+        errorText = ""
+        If stepSize <= 0 Then
+            errorText = "The step size must be greater than 0."
+        Else
+            stepDiff = stepSize
+        End If
     End Sub
 
     Public Sub CheckPercentage(ByRef seed As Double, ByRef seedWasGenerated As Object, ByRef errorText As String)
