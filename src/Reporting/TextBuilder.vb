@@ -85,6 +85,21 @@ Module TextBuilder
         Return NextInteger(low, high)
     End Function
 
+    Public Function GetRandomNumber() As Double
+        Return _random.NextDouble()
+    End Function
+
+    Public Function GetRandomIntegers(ByVal low As Integer, ByVal high As Integer) As Integer
+        Return NextInteger(low, high)
+    End Function
+
+    ''' <summary>True when alpha lies strictly between 0 and 1; otherwise False, with a message.</summary>
+    Public Function ConvertAlpha3(ByVal alpha As Double, ByRef errorText As String) As Boolean
+        If alpha > 0 AndAlso alpha < 1 Then Return True
+        errorText = "The significance level must lie between 0 and 1."
+        Return False
+    End Function
+
 #Region "Seed set-up under the callers' names"
 
     Public Sub CheckVariance(ByRef seed As Double, ByRef seedWasGenerated As Object, ByRef errorText As String)
