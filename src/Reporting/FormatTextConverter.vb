@@ -4,10 +4,13 @@ Namespace Reporting
 ''' breaks, tabs and backslashes are written as \n, \r, \t and \\, so the text survives a
 ''' line-based file; the decoding names undo exactly that.
 ''' </summary>
-Module FormatTextConverter
+Public NotInheritable Class FormatTextConverter
+
+    Private Sub New()
+    End Sub
 
     ''' <summary>Settings text as one line of file text.</summary>
-    Public Function Encode(ByVal text As String) As String
+    Public Shared Function Encode(ByVal text As String) As String
         If text Is Nothing Then Return ""
         Dim result As New System.Text.StringBuilder(text.Length)
         For Each ch As Char In text
@@ -23,7 +26,7 @@ Module FormatTextConverter
     End Function
 
     ''' <summary>File text written by Encode back as the settings text.</summary>
-    Public Function Decode(ByVal text As String) As String
+    Public Shared Function Decode(ByVal text As String) As String
         If text Is Nothing Then Return ""
         text = text.TrimEnd(ControlChars.Cr, ControlChars.Lf)
         Dim result As New System.Text.StringBuilder(text.Length)
@@ -45,53 +48,165 @@ Module FormatTextConverter
         Return result.ToString()
     End Function
 
-    Public Function ToFileText(ByVal text As String) As String
+    Public Shared Function ToFileText(ByVal text As String) As String
         Return Encode(text)
     End Function
 
-    Public Function FormatText(ByVal text As String) As String
+    Public Shared Function FormatText(ByVal text As String) As String
         Return Encode(text)
     End Function
 
-    Public Function Encipher(ByVal text As String) As String
+    Public Shared Function Encipher(ByVal text As String) As String
         Return Encode(text)
     End Function
 
-    Public Function Fix3Char(ByVal text As String) As String
+    Public Shared Function Fix3Char(ByVal text As String) As String
         Return Encode(text)
     End Function
 
-    Public Function BlankINF(ByVal text As String) As String
+    Public Shared Function BlankINF(ByVal text As String) As String
         Return Encode(text)
     End Function
 
-    Public Function WrapInXmlRoot(ByVal text As String) As String
+    Public Shared Function WrapInXmlRoot(ByVal text As String) As String
         Return Encode(text)
     End Function
 
-    Public Function FromFileText(ByVal text As String) As String
+    Public Shared Function FromFileText(ByVal text As String) As String
         Return Decode(text)
     End Function
 
-    Public Function Decipher(ByVal text As String) As String
+    Public Shared Function Decipher(ByVal text As String) As String
         Return Decode(text)
     End Function
 
-    Public Function UnblankINF(ByVal text As String) As String
+    Public Shared Function UnblankINF(ByVal text As String) As String
         Return Decode(text)
     End Function
 
-    Public Function StringToVar(ByVal text As String) As String
+    Public Shared Function StringToVar(ByVal text As String) As String
         Return Decode(text)
     End Function
 
-    Public Function ConvertText(ByVal text As String) As String
+    Public Shared Function ConvertText(ByVal text As String) As String
         Return Decode(text)
     End Function
 
-    Public Function XMLStringtoXmlNode(ByVal text As String) As String
+    Public Shared Function XMLStringtoXmlNode(ByVal text As String) As String
         Return Decode(text)
     End Function
 
-End Module
+    Public Shared Function StrToCharData(ByVal text As String) As String
+        Return Encode(text)
+    End Function
+
+    Public Shared Function EncodeText(ByVal text As String) As String
+        Return Encode(text)
+    End Function
+
+    Public Shared Function AddPref(ByVal text As String) As String
+        Return Encode(text)
+    End Function
+
+    Public Shared Function PackTextBox(ByVal text As String) As String
+        Return Encode(text)
+    End Function
+
+    Public Shared Function Encrypt(ByVal text As String) As String
+        Return Encode(text)
+    End Function
+
+    Public Shared Function ToFileFormat(ByVal text As String) As String
+        Return Encode(text)
+    End Function
+
+    Public Shared Function Quote(ByVal text As String) As String
+        Return Encode(text)
+    End Function
+
+    Public Shared Function ArrayToString(ByVal text As String) As String
+        Return Encode(text)
+    End Function
+
+    Public Shared Function StreamToString(ByVal text As String) As String
+        Return Encode(text)
+    End Function
+
+    Public Shared Function ToStorageText(ByVal text As String) As String
+        Return Encode(text)
+    End Function
+
+    Public Shared Function ConvertToText(ByVal text As String) As String
+        Return Encode(text)
+    End Function
+
+    Public Shared Function DT_to_String(ByVal text As String) As String
+        Return Encode(text)
+    End Function
+
+    Public Shared Function ToCSV(ByVal text As String) As String
+        Return Encode(text)
+    End Function
+
+    Public Shared Function FromStringArrayToString(ByVal text As String) As String
+        Return Decode(text)
+    End Function
+
+    Public Shared Function CharDataToStr(ByVal text As String) As String
+        Return Decode(text)
+    End Function
+
+    Public Shared Function DecodeText(ByVal text As String) As String
+        Return Decode(text)
+    End Function
+
+    Public Shared Function GetPref(ByVal text As String) As String
+        Return Decode(text)
+    End Function
+
+    Public Shared Function xSPLDeobFromBytes64(ByVal text As String) As String
+        Return Decode(text)
+    End Function
+
+    Public Shared Function DeserializeObject(ByVal text As String) As String
+        Return Decode(text)
+    End Function
+
+    Public Shared Function Unpacking(ByVal text As String) As String
+        Return Decode(text)
+    End Function
+
+    Public Shared Function Convert(ByVal text As String) As String
+        Return Decode(text)
+    End Function
+
+    Public Shared Function F10F10F10(ByVal text As String) As String
+        Return Decode(text)
+    End Function
+
+    Public Shared Function FromFileFormat(ByVal text As String) As String
+        Return Decode(text)
+    End Function
+
+    Public Shared Function String_(ByVal text As String) As String
+        Return Decode(text)
+    End Function
+
+    Public Shared Function MakeCleanArray(ByVal text As String) As String
+        Return Decode(text)
+    End Function
+
+    Public Shared Function StringToStream(ByVal text As String) As String
+        Return Decode(text)
+    End Function
+
+    Public Shared Function FromStorageText(ByVal text As String) As String
+        Return Decode(text)
+    End Function
+
+    Public Shared Function String_to_DT(ByVal text As String) As String
+        Return Decode(text)
+    End Function
+
+End Class
 End Namespace

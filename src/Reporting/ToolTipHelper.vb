@@ -11,6 +11,8 @@ Module ToolTipHelper
     Public OutputActive As Boolean
     ''' <summary>True while the mouse is inside the control that owns the tip.</summary>
     Public MouseInside As Boolean
+    ''' <summary>True while tips are to be kept from showing.</summary>
+    Public SuppressTips As Boolean
     ''' <summary>True while a session of the program is running.</summary>
     Public SessionActive As Boolean
 
@@ -67,6 +69,38 @@ Module ToolTipHelper
     End Sub
 
     Public Sub ApplyFormSettings(ByVal tip As ToolTip, ByVal container As Control)
+        ApplyToolTips(tip, container)
+    End Sub
+
+    Public Sub SetFormToolTip(ByVal tip As ToolTip, ByVal container As Control)
+        ApplyToolTips(tip, container)
+    End Sub
+
+    Public Sub InitForm(ByVal tip As ToolTip, ByVal container As Control)
+        ApplyToolTips(tip, container)
+    End Sub
+
+    Public Sub GenToolTips(ByVal tip As ToolTip, ByVal container As Control)
+        ApplyToolTips(tip, container)
+    End Sub
+
+    Public Sub AttachToolTips(ByVal tip As ToolTip, ByVal container As Control)
+        ApplyToolTips(tip, container)
+    End Sub
+
+    Public Sub PutToolTips(ByVal tip As ToolTip, ByVal container As Control)
+        ApplyToolTips(tip, container)
+    End Sub
+
+    Public Sub CreateToolTips(ByVal tip As ToolTip, ByVal container As Control)
+        ApplyToolTips(tip, container)
+    End Sub
+
+    Public Sub P_594_ToolTip_InitializeLoadCtrl(ByVal tip As ToolTip, ByVal container As Control)
+        ApplyToolTips(tip, container)
+    End Sub
+
+    Public Sub SetupTooltips(ByVal tip As ToolTip, ByVal container As Control)
         ApplyToolTips(tip, container)
     End Sub
 
