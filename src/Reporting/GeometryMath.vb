@@ -157,7 +157,7 @@ Module GeometryMath
         If pen Is Nothing Then pen = New Pen(Color.Black)
         If lineGroups.Group Is Nothing OrElse lineGroups.Group.Length = 0 Then Exit Sub
         Dim index As Integer = System.Math.Max(0, System.Math.Min(lineGroups.Grp, lineGroups.Group.Length - 1))
-        SetLinePen(styleType, lineGroups.Group(index), points, pen, symbols)
+        PenFromLine(lineGroups.Group(index), pen)
     End Sub
 
     Public Sub ApplyLineStyleWithSymbol(ByVal styleType As Integer, ByVal lineGroups As LegendStructures.LineGroupsStructure, ByVal points As Object, ByRef pen As Pen, ByVal symbols As Object)
@@ -168,12 +168,16 @@ Module GeometryMath
         ApplyLineStyle(styleType, lineGroups, points, pen, symbols)
     End Sub
 
+    Public Sub SetLinePen(ByVal styleType As Integer, ByVal lineGroups As LegendStructures.LineGroupsStructure, ByVal points As Object, ByRef pen As Pen, ByVal symbols As Object)
+        ApplyLineStyle(styleType, lineGroups, points, pen, symbols)
+    End Sub
+
     Public Sub DrawLinePartially(ByVal styleType As Integer, ByVal lineGroups As LegendStructures.LineGroupsStructure, ByVal points As Object, ByRef pen As Pen, ByVal symbols As Object)
         ApplyLineStyle(styleType, lineGroups, points, pen, symbols)
     End Sub
 
     ''' <summary>Sets up pen from one line: colour with its transparency, width, dashes and arrowheads.</summary>
-    Public Sub SetLinePen(ByVal styleType As Integer, ByVal line As LegendStructures.LineStructure, ByVal points As Object, ByRef pen As Pen, Optional ByVal symbols As Object = Nothing)
+    Private Sub PenFromLine(ByVal line As LegendStructures.LineStructure, ByRef pen As Pen)
         If pen Is Nothing Then pen = New Pen(Color.Black)
         Dim alpha As Integer = System.Math.Max(0, System.Math.Min(255, CInt(255 - line.Transparency * 2.55)))
         pen.Color = Color.FromArgb(alpha, line.Fill.SolidColor)
