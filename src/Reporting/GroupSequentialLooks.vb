@@ -1,0 +1,27 @@
+Namespace Reporting
+''' <summary>
+''' Working copies of the looks of a group sequential design. A design's boundaries are computed
+''' on a copy of its looks, which is then copied back.
+''' </summary>
+Module GroupSequentialLooks
+
+    ''' <summary>
+    ''' Copies looks 0 to count of source into target (enlarged when too short), each as its own
+    ''' clone, with the number of sides of the test set to sides.
+    ''' </summary>
+    Public Sub CopyLooks(ByVal count As Integer, ByVal sides As Double, ByVal source() As GroupSequentialModule.LookType, ByRef target() As GroupSequentialModule.LookType)
+        If source Is Nothing Then Exit Sub
+        Dim last As Integer = System.Math.Min(count, source.Length - 1)
+        If target Is Nothing OrElse target.Length < last + 1 Then ReDim Preserve target(last)
+        For i As Integer = 0 To last
+            target(i) = CType(source(i).Clone(), GroupSequentialModule.LookType)
+            target(i).Sides = sides
+        Next
+    End Sub
+
+    Public Sub CopyLookArray(ByVal count As Integer, ByVal sides As Double, ByVal source() As GroupSequentialModule.LookType, ByRef target() As GroupSequentialModule.LookType)
+        CopyLooks(count, sides, source, target)
+    End Sub
+
+End Module
+End Namespace
