@@ -67,6 +67,18 @@ Module ControlChartRules
         range.N = range.Last - range.First + 1
     End Sub
 
+    Public Sub SetRowRange(ByVal lastRow As Integer, ByRef range As ChartParameterTypes.RowRangeExtType)
+        If range.Method = CalcMethodType.DesignRowRange AndAlso range.FirstRow > 0 Then
+            range.First = range.FirstRow
+            range.Last = If(range.LastRow > 0, System.Math.Min(range.LastRow, lastRow), lastRow)
+        Else
+            range.First = 1
+            range.Last = lastRow
+        End If
+        If range.Last < range.First Then range.Last = range.First - 1
+        range.N = range.Last - range.First + 1
+    End Sub
+
     ''' <summary>
     ''' Fits the least-squares line a + b × row to the subgroups 1..count of the given segment that
     ''' have data: their ranges when rangeChart is set, otherwise their means. With fewer than two
