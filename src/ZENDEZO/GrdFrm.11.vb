@@ -93,24 +93,24 @@ Partial Public NotInheritable Class GrdFrm
             End If
         Next
 
-        AddHandler GetButton().Click, AddressOf OnToolbarButtonClick
+        AddHandler Button1.Click, AddressOf OnToolbarButtonClick
         AddHandler GetButton02().Click, AddressOf OnToolbarButtonClick
         AddHandler GetButton01().Click, AddressOf OnToolbarButtonClick
         AddHandler GetButtonOrangeSecond().Click, AddressOf OnToolbarButtonClick
 
-        GetOrangeButtonOne().Image = ImageFactory.ScaleImage(GetOrangeButtonOne().Image, 1, True)
-        AddHandler GetOrangeButtonOne().Click, AddressOf OnToolbarButtonClick
+        OrangeButtonOne.Image = ImageFactory.ScaleImage(OrangeButtonOne.Image, 1, True)
+        AddHandler OrangeButtonOne.Click, AddressOf OnToolbarButtonClick
 
         ' The purchase button is shown only when the edition is not registered.
         GetOrangeButton2().Visible = Not GlobalSettings.Edition.IsRegistered
         GetOrangeButton2().Image = ImageFactory.ScaleImage(GetOrangeButton2().Image, 1, True)
-        GetOrangeButton1().Image = ImageFactory.ScaleImage(GetOrangeButton1().Image, 1, True)
+        OrangeButton1.Image = ImageFactory.ScaleImage(OrangeButton1.Image, 1, True)
         AddHandler GetOrangeButton2().Click, AddressOf OnToolbarButtonClick
-        AddHandler GetOrangeButton1().Click, AddressOf OnToolbarButtonClick
+        AddHandler OrangeButton1.Click, AddressOf OnToolbarButtonClick
 
         ' Every item on this strip is routed to RouteToolStripClick, which casts the sender to
         ' ToolStripButton. Any other kind of item would throw when clicked.
-        For Each item In GetToolStripHost().Items
+        For Each item In toolStrip.Items
             AddHandler item.Click, AddressOf RouteToolStripClick
             If Not item.Image Is Nothing Then
                 item.Image = ImageFactory.ScaleImage(item.Image, 1, True)
@@ -124,7 +124,7 @@ Partial Public NotInheritable Class GrdFrm
             RecentButton.Image = ImageFactory.ScaleImage(RecentButton.Image, 1, True)
             FavoritesButton.Image = ImageFactory.ScaleImage(FavoritesButton.Image, 1, True)
             CurrentButton.Image = ImageFactory.ScaleImage(CurrentButton.Image, 1, True)
-            GetTransformationButton().Image = ImageFactory.ScaleImage(GetTransformationButton().Image, 1, True)
+            TransformationButton.Image = ImageFactory.ScaleImage(TransformationButton.Image, 1, True)
             GetClickButtonOrange().Image = ImageFactory.ScaleImage(GetClickButtonOrange().Image, 1, True)
             GetHoverButtonPrimary().Image = ImageFactory.ScaleImage(GetHoverButtonPrimary().Image, 1, True)
             GetActionButtonSecondary().BackgroundImage = ImageFactory.ScaleImage(GetActionButtonSecondary().BackgroundImage, 1, True)
@@ -132,16 +132,16 @@ Partial Public NotInheritable Class GrdFrm
             ' Only on high-DPI screens with a scale factor below 1, the five strip icons get a
             ' further reduction to 0.9.
             If GlobalSettings.DpiOptions.ScaleFactor < 1 Then
-                GetToolButtonOne().Image = ImageFactory.ScaleImage(GetToolButtonOne().Image, 0.9, False)
+                ToolButtonOne.Image = ImageFactory.ScaleImage(ToolButtonOne.Image, 0.9, False)
                 GetToolButtonTwo().Image = ImageFactory.ScaleImage(GetToolButtonTwo().Image, 0.9, False)
-                GetToolButtonThree().Image = ImageFactory.ScaleImage(GetToolButtonThree().Image, 0.9, False)
+                ToolButtonThree.Image = ImageFactory.ScaleImage(ToolButtonThree.Image, 0.9, False)
                 GetToolButtonFour().Image = ImageFactory.ScaleImage(GetToolButtonFour().Image, 0.9, False)
                 GetToolButtonFive().Image = ImageFactory.ScaleImage(GetToolButtonFive().Image, 0.9, False)
             End If
         End If
 
-        GetSecondaryButton().Image = ImageFactory.ScaleImage(GetSecondaryButton().Image, 1, True)
-        GetActionButton().Image = ImageFactory.ScaleImage(GetActionButton().Image, 1, True)
+        SecondaryButton.Image = ImageFactory.ScaleImage(SecondaryButton.Image, 1, True)
+        ActionButton.Image = ImageFactory.ScaleImage(ActionButton.Image, 1, True)
         GetOrangeButton().Image = ImageFactory.ScaleImage(GetOrangeButton().Image, 0.65, True)
 
     End Sub
@@ -157,15 +157,15 @@ Partial Public NotInheritable Class GrdFrm
         Dim index As Integer
         Dim buttonName As String = CType(sender, System.Windows.Forms.Button).Name
 
-        If buttonName = GetOrangeButtonTwo().Name Then
+        If buttonName = OrangeButtonTwo.Name Then
             Menu_File_New.PerformClick()
-        ElseIf buttonName = GetOrangeButtonThree().Name Then
+        ElseIf buttonName = OrangeButtonThree.Name Then
             Menu_File_Open.PerformClick()
-        ElseIf buttonName = GetOrangeButtonFour().Name Then
+        ElseIf buttonName = OrangeButtonFour.Name Then
             Menu_File_Last1.PerformClick()
-        ElseIf buttonName = GetOrangeButtonFive().Name Then
+        ElseIf buttonName = OrangeButtonFive.Name Then
             Menu_File_Save.PerformClick()
-        ElseIf buttonName = GetButton().Name Then
+        ElseIf buttonName = Button1.Name Then
             Menu_Data_Transformations_RecalcAll.PerformClick()
         ElseIf buttonName = GetButton02().Name Then
             ' Items is read from 1 to Total. Only the first Right or Justify column is edited; if
@@ -181,30 +181,30 @@ Partial Public NotInheritable Class GrdFrm
             GetButton02().Enabled = False
             GetButton02().Enabled = True
         ElseIf buttonName = GetButton01().Name Then
-            GetTransformationsMenuItem().PerformClick()
+            TransformationsMenuItem.PerformClick()
             GetButton01().Enabled = False
             GetButton01().Enabled = True
         ElseIf buttonName = GetButtonOrangeSecond().Name Then
-            GetUmber().PerformClick()
+            Umber.PerformClick()
             GetButtonOrangeSecond().Enabled = False
             GetButtonOrangeSecond().Enabled = True
-        ElseIf buttonName = GetOrangeButtonSix().Name Then
+        ElseIf buttonName = OrangeButtonSix.Name Then
             Menu_Window_PASSHome.PerformClick()
-        ElseIf buttonName = GetOrangeButtonTen().Name Then
+        ElseIf buttonName = OrangeButtonTen.Name Then
             Menu_Window_Output.PerformClick()
-        ElseIf buttonName = GetOrangeButtonEleven().Name Then
+        ElseIf buttonName = OrangeButtonEleven.Name Then
             Menu_Window_OutputGallery.PerformClick()
-        ElseIf buttonName = GetOrangeButtonOne().Name Then
+        ElseIf buttonName = OrangeButtonOne.Name Then
             Menu_Help_SpreadsheetHelp.PerformClick()
         ElseIf buttonName = GetOrangeButton2().Name Then
             Menu_Help_PurchaseInfo.PerformClick()
-        ElseIf buttonName = GetOrangeButton1().Name Then
+        ElseIf buttonName = OrangeButton1.Name Then
             GetMenuItem6().PerformClick()
-        ElseIf buttonName = GetOrangeButtonEight().Name Then
+        ElseIf buttonName = OrangeButtonEight.Name Then
             Menu_Data_Fill.PerformClick()
-        ElseIf buttonName = GetOrangeButtonNine().Name Then
+        ElseIf buttonName = OrangeButtonNine.Name Then
             Menu_Data_Sort.PerformClick()
-        ElseIf buttonName = GetDataEntrySearchButton().Name Then
+        ElseIf buttonName = DataEntrySearchButton.Name Then
             Menu_Data_DataEntrySearch.PerformClick()
         End If
 
@@ -220,11 +220,11 @@ Partial Public NotInheritable Class GrdFrm
         Cursor.Current = Cursors.WaitCursor
         Dim itemName As String = CType(sender, System.Windows.Forms.ToolStripButton).Name
 
-        If itemName = GetToolButtonOne().Name Then
+        If itemName = ToolButtonOne.Name Then
             Menu_Edit_Cut.PerformClick()
         ElseIf itemName = GetToolButtonTwo().Name Then
             Menu_Edit_Copy.PerformClick()
-        ElseIf itemName = GetToolButtonThree().Name Then
+        ElseIf itemName = ToolButtonThree.Name Then
             Menu_Edit_Paste.PerformClick()
         ElseIf itemName = GetToolButtonFour().Name Then
             Menu_Edit_Undo.PerformClick()
@@ -236,7 +236,7 @@ Partial Public NotInheritable Class GrdFrm
 
     Private Sub HideOverlayAndSaveChoice(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
-        GetPanelMain().Visible = False
+        PanelMain.Visible = False
         ' The upgrade ad count is stored as the update-check index, then saved as text.
         GlobalSettings.UpdateCheckFreqIndex = GlobalSettings.UpgradeAdCount
         ImageFactory.SaveSetting(ImageFactory.GridArea.Default2, StringTable.ReadString(184315), StringTable.ReadString(421835), CStr(GlobalSettings.UpdateCheckFreqIndex), True)
@@ -251,7 +251,7 @@ Partial Public NotInheritable Class GrdFrm
 
     Private Sub ForwardClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
-        GetMenuItemFive().PerformClick()
+        MenuItemFive.PerformClick()
 
     End Sub
 
@@ -268,7 +268,7 @@ Partial Public NotInheritable Class GrdFrm
             ' The integer is cast straight to PopupState, so it must match a defined member of
             ' that enum.
             popup = New ToolbarPopupFrm(CType(0, ToolbarPopupFrm.PopupState), Me)
-            GetDropDownPopupSecond().ShowPopup(Me, popup)
+            DropDownPopupSecond.ShowPopup(Me, popup)
         End If
 
     End Sub
@@ -289,7 +289,7 @@ Partial Public NotInheritable Class GrdFrm
             _undoEnabledFlag = False
             Dim popup As ToolbarPopupFrm
             popup = New ToolbarPopupFrm(CType(1, ToolbarPopupFrm.PopupState), Me)
-            GetDropDownPopupMain().ShowPopup(Me, popup)
+            DropDownPopupMain.ShowPopup(Me, popup)
         End If
 
     End Sub
@@ -306,7 +306,7 @@ Partial Public NotInheritable Class GrdFrm
             _undoEnabledFlag = False
             Dim popup As ToolbarPopupFrm
             popup = New ToolbarPopupFrm(CType(3, ToolbarPopupFrm.PopupState), Me)
-            GetTransformationButton().ShowPopup(Me, popup)
+            TransformationButton.ShowPopup(Me, popup)
         End If
 
     End Sub
@@ -339,19 +339,19 @@ Partial Public NotInheritable Class GrdFrm
 
         MainPanel.Visible = expanded
         _menuRefreshFlag = expanded
-        GetMenuItemFive().Checked = expanded
+        MenuItemFive.Checked = expanded
 
         If expanded Then
             ImageFactory.StylePanel(MainPanel)
-            GetButton03().Image = ImageFactory.ScaleImage(ImageResources.Panel_Collapse_Dark, 1, True)
+            Button03.Image = ImageFactory.ScaleImage(ImageResources.Panel_Collapse_Dark, 1, True)
         Else
-            GetButton03().Image = ImageFactory.ScaleImage(ImageResources.Panel_Expand_Dark, 1, True)
+            Button03.Image = ImageFactory.ScaleImage(ImageResources.Panel_Expand_Dark, 1, True)
         End If
 
-        Dim panelButton As System.Windows.Forms.Control = GetButton03()
+        Dim panelButton As System.Windows.Forms.Control = Button03
         ToolTipHelper.SetToolTip(HelpToolTip, panelButton, If(expanded, StringTable.ReadString(279826), StringTable.ReadString(279791)))
         ' The button is written back after its tooltip is set.
-        SetButton03(CType(panelButton, RenlevoControls.ButtonOrange))
+        Button03 = CType(panelButton, RenlevoControls.ButtonOrange)
 
     End Sub
 
@@ -375,9 +375,9 @@ Partial Public NotInheritable Class GrdFrm
     ''' </summary>
     Private Sub SetSidePanelVisible(ByVal visible As Boolean)
 
-        GetPanelTop().Visible = visible
+        PanelTop.Visible = visible
         _toolbarVisibleFlag = visible
-        GetMenuItemSix().Checked = visible
+        MenuItemSix.Checked = visible
 
     End Sub
 

@@ -45,16 +45,16 @@ Partial Public NotInheritable Class GrdFrm
         End If
 
         'Update Sheet Column name in context menu
-        GetMenuItem162().Text = StringTable.ReadString(421917) + CStr(Sheet.ActiveColumnIndex + 1)
+        MenuItem162.Text = StringTable.ReadString(421917) + CStr(Sheet.ActiveColumnIndex + 1)
 
         ' The strip is reused, so its defaults are reset on every opening.
-        GetAddCaseMenuItem().Visible = True
+        AddCaseMenuItem.Visible = True
         GetFilterMenuItem().Visible = True
         Context_Edit_CopyWithFilter.Enabled = False
         Context_Edit_CopyAllWithFilter.Enabled = False
         'Default column settings
         If _groupByDefinition.FilterActive Then
-            GetAddCaseMenuItem().Checked = True
+            AddCaseMenuItem.Checked = True
             GetFilterMenuItem().Enabled = True
 
             ' Copying with the filter is offered only while a filter is active and no analysis
@@ -65,7 +65,7 @@ Partial Public NotInheritable Class GrdFrm
             End If
 
         Else
-            GetAddCaseMenuItem().Checked = False
+            AddCaseMenuItem.Checked = False
             GetFilterMenuItem().Enabled = False
         End If
 
@@ -76,7 +76,7 @@ Partial Public NotInheritable Class GrdFrm
             GetFilterMenuItem().Checked = False
         End If
 
-        GetZephyr().Checked = _groupBy.GroupByON
+        Zephyr.Checked = _groupBy.GroupByON
 
         'Change Delete/Insert to Row/Column form
         UpdateInsertDeleteItems(Context_Edit_Delete, Context_Edit_Insert)
@@ -265,7 +265,7 @@ Partial Public NotInheritable Class GrdFrm
         _cellValue = Spread.ActiveSheet.ActiveCell.Value
 
         GetOrangeButtonSeven().Visible = False
-        Spread.EditingControl.ContextMenuStrip = GetContextMenuMain()
+        Spread.EditingControl.ContextMenuStrip = ContextMenuMain
 
         Context_Formula_Undo.Enabled = False
         ' With the session set to Fatal, OnEditMenuOpening keeps the copy-with-filter items
@@ -381,7 +381,7 @@ Partial Public NotInheritable Class GrdFrm
         GetMenuItemSecondary().Visible = False
         GetAmber().Visible = False
         GetMenuItemSlot14().Visible = True
-        GetSeparator042().Visible = True
+        Separator042.Visible = True
 
         Dim DataColumnNum, ActCol As Integer
         ' In split mode the sheet is transposed. The data column comes from the active row and the
@@ -394,7 +394,7 @@ Partial Public NotInheritable Class GrdFrm
             ActCol = GetSheetView2().ActiveColumnIndex
         End If
 
-        GetMenuItem153().Text = StringTable.ReadString(421917) + CStr(DataColumnNum)
+        MenuItem153.Text = StringTable.ReadString(421917) + CStr(DataColumnNum)
         ' Information rows 0 to 9 each have their own label. Row 0 and anything past 9 hide the
         ' item, and past 9 its separator is hidden too.
         Select Case ActCol
@@ -437,11 +437,11 @@ Partial Public NotInheritable Class GrdFrm
                 End If
             Case Else
                 GetMenuItemSlot14().Visible = False
-                GetSeparator042().Visible = False
+                Separator042.Visible = False
         End Select
 
         ' The separator shows only when the filter items or the row-4 item are visible.
-        GetSeparatorB().Visible = GetMenuItemPrimary().Visible Or GetMenuItemSlot16().Visible
+        SeparatorB.Visible = GetMenuItemPrimary().Visible Or GetMenuItemSlot16().Visible
 
         'Delete/Insert to Row/Column form
         UpdateInsertDeleteItems(Context_EditVI_Delete, Context_EditVI_Insert)

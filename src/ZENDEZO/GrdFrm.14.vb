@@ -48,7 +48,7 @@ Partial Public NotInheritable Class GrdFrm
             ToolTipHelper.SetToolTip(tip, tipControl, _
             GlobalSettings.UpdateLinks(37) _
              )
-            Me.SetHoverButtonSecondary(CType(tipControl, RenlevoControls.ButtonNC))
+            Me.HoverButtonSecondary = CType(tipControl, RenlevoControls.ButtonNC)
             Me.HelpToolTip = tip
             Me.GetSplitContainer().Panel1Collapsed = False
             LayoutPanels(True)
@@ -99,7 +99,7 @@ Partial Public NotInheritable Class GrdFrm
             ToolTipHelper.SetToolTip(tip, tipControl, _
             GlobalSettings.UpdateLinks(36) _
              )
-            Me.SetHoverButtonSecondary(CType(tipControl, RenlevoControls.ButtonNC))
+            Me.HoverButtonSecondary = CType(tipControl, RenlevoControls.ButtonNC)
             Me.HelpToolTip = tip
             Me.GetMenuItemThree().Checked = False
             Me.GetMenuItemFour().Visible = False
@@ -174,7 +174,7 @@ Partial Public NotInheritable Class GrdFrm
             ToolTipHelper.SetToolTip(tip, tipControl, _
             GlobalSettings.UpdateLinks(28) _
              )
-            Me.SetClickButtonOrange(CType(tipControl, RenlevoControls.ButtonOrange))
+            Me.ClickButtonOrange = CType(tipControl, RenlevoControls.ButtonOrange)
             Me.HelpToolTip = tip
         Else
 
@@ -197,7 +197,7 @@ Partial Public NotInheritable Class GrdFrm
             ToolTipHelper.SetToolTip(tip, tipControl, _
             GlobalSettings.UpdateLinks(29) _
              )
-            Me.SetClickButtonOrange(CType(tipControl, RenlevoControls.ButtonOrange))
+            Me.ClickButtonOrange = CType(tipControl, RenlevoControls.ButtonOrange)
             Me.HelpToolTip = tip
         End If
     End Sub
@@ -222,12 +222,12 @@ Partial Public NotInheritable Class GrdFrm
         If state = True Then
             GlobalSettings.DecimalSeparatorIndex = 1
             'showing
-            Me.GetVarInfoHoldMenuItem().Checked = True
+            Me.VarInfoHoldMenuItem.Checked = True
         Else
 
             GlobalSettings.DecimalSeparatorIndex = 0
             'hidden
-            Me.GetVarInfoHoldMenuItem().Checked = False
+            Me.VarInfoHoldMenuItem.Checked = False
         End If
     End Sub
 
@@ -239,7 +239,7 @@ Partial Public NotInheritable Class GrdFrm
         If show Then
             Me.GetClickButtonOrange().Visible = True
             ' make it visible
-            Me.GetPanelHeader().Width = CType(( _
+            Me.PanelHeader.Width = CType(( _
              (Me.GetPanelCurved().Width + Me.GetClickButtonOrange().Width) +  _
              Me.GetCurvedPanelOne().Width) + ImageFactory.ScaleX(12), _
              Integer)
@@ -248,7 +248,7 @@ Partial Public NotInheritable Class GrdFrm
         Else
             'make it not visible	
             Me.GetClickButtonOrange().Visible = False
-            Me.GetPanelHeader().Width = CType(( _
+            Me.PanelHeader.Width = CType(( _
              Me.GetPanelCurved().Width + Me.GetCurvedPanelOne().Width) +  _
              ImageFactory.ScaleX(9), Integer)
             ' it is now the smallest size

@@ -38,11 +38,11 @@ Partial Public NotInheritable Class GrdFrm
 		' When a context menu opens, it takes its undo text and enabled state from the main menu
 		' so they match.
 		Context_FPSDS_Undo.Text = Menu_Edit_Undo.Text
-		GetFirstMenuItem().Text = GetMenuItemSlot12().Text
+		FirstMenuItem.Text = GetMenuItemSlot12().Text
 		Context_FPSDS_Undo.Enabled = Menu_Edit_Undo.Enabled
-		GetFirstMenuItem().Enabled = GetMenuItemSlot12().Enabled
+		FirstMenuItem.Enabled = GetMenuItemSlot12().Enabled
 		' The column index is 0-based, so 1 is added to show a 1-based number.
-		GetMenuItemB().Text = StringTable.ReadString(421917) & CStr(GetSheetView().ActiveColumnIndex + 1)
+		MenuItemB.Text = StringTable.ReadString(421917) & CStr(GetSheetView().ActiveColumnIndex + 1)
 		UpdateInsertDeleteItems(Context_FPSDS_Delete, Context_FPSDS_Insert)
 
 	End Sub
@@ -110,18 +110,18 @@ Partial Public NotInheritable Class GrdFrm
 		DescStatShowingFlag = NewState
 		SetRowHeaderWidths()
 
-		' This copies the widths and labels of the leading columns from get_Sheet so both views
+		' This copies the widths and labels of the leading columns from Sheet so both views
 		' stay aligned while row header widths change.
 		For J As Integer = 0 To GlobalSettings.FirstRowIndex - 1
-			GetSheetView().SetColumnWidth(J, get_Sheet().GetColumnWidth(J))
-			GetSheetView().SetColumnLabel(0, J, get_Sheet().GetColumnLabel(0, J))
+			GetSheetView().SetColumnWidth(J, Sheet.GetColumnWidth(J))
+			GetSheetView().SetColumnLabel(0, J, Sheet.GetColumnLabel(0, J))
 		Next
 
 		If NewState = True Then
 
 			GetMenuItem23().Checked = True
 			GetMainSplitter().Panel2Collapsed = False
-			GetContentPanel().Visible = True
+			ContentPanel.Visible = True
 			GetCurvedPanel().Visible = False
 
 			' Passing False recomputes everything only if the row count changed; otherwise it
@@ -129,13 +129,13 @@ Partial Public NotInheritable Class GrdFrm
 			RefreshDescStats(False)
 		Else
 			GetMenuItem23().Checked = False
-			GetContentPanel().Visible = False
+			ContentPanel.Visible = False
 			GetCurvedPanel().Visible = True
 
 			GetMainSplitter().Panel2Collapsed = True
 
 			' When the panel hides, focus goes back to the preview grid.
-			Dim tempRefParam2 As Boolean = get_PreviewSpread().Focus()
+			Dim tempRefParam2 As Boolean = PreviewSpread.Focus()
 		End If
 
 	End Sub
@@ -204,11 +204,11 @@ Partial Public NotInheritable Class GrdFrm
 		Else
 			' A change in the sheet's non-empty row count affects every column, so all columns are
 			' queued again.
-			If _maxRecentFiles <> get_Sheet().NonEmptyRowCount Then
+			If _maxRecentFiles <> Sheet.NonEmptyRowCount Then
 				AddSelectedRows(1, ProcDataHelpers.GetNonEmptyColumnCount())
 			End If
 		End If
-		_maxRecentFiles = get_Sheet().NonEmptyRowCount
+		_maxRecentFiles = Sheet.NonEmptyRowCount
 
 		UpdateCountLabel()
 

@@ -58,8 +58,8 @@ Partial Public NotInheritable Class GrdFrm
         Dim result, lastWidth, firstWidth As Single
         Try
             gr = Me.CreateGraphics()
-            lastWidth = gr.MeasureString(lastLabel, get_PreviewSpread().Font).Width + 8.0F
-            firstWidth = gr.MeasureString(firstLabel, get_Spread().Font).Width + 8.0F
+            lastWidth = gr.MeasureString(lastLabel, PreviewSpread.Font).Width + 8.0F
+            firstWidth = gr.MeasureString(firstLabel, Spread.Font).Width + 8.0F
             result = SpecialFunctions.Max(lastWidth, firstWidth)
         Catch ex As Exception
             ' If measuring fails, the width is estimated from the character count of the last
@@ -87,9 +87,9 @@ Partial Public NotInheritable Class GrdFrm
                 ' other mode they do not widen the header.
                 Select Case SplitMode
                     Case AppEnums.DataStore.Disabled
-                        With get_PreviewSheet()
+                        With PreviewSheet
                             For i = 0 To .RowCount - 1
-                                labelWidth = gr.MeasureString(.GetRowLabel(i, 0), get_Spread().Font).Width + 8.0F
+                                labelWidth = gr.MeasureString(.GetRowLabel(i, 0), Spread.Font).Width + 8.0F
                                 maxWidth = SpecialFunctions.Max(labelWidth, maxWidth)
                             Next
                         End With
@@ -101,7 +101,7 @@ Partial Public NotInheritable Class GrdFrm
                         ' Hidden descriptive-statistics rows are skipped, so a long label in a
                         ' hidden row does not widen the header.
                         If .Rows(j).Visible Then
-                            labelWidth = gr.MeasureString(.GetRowLabel(j, 0), get_Spread().Font).Width + 8.0F
+                            labelWidth = gr.MeasureString(.GetRowLabel(j, 0), Spread.Font).Width + 8.0F
                             maxWidth = SpecialFunctions.Max(labelWidth, maxWidth)
                         End If
                     Next
@@ -111,7 +111,7 @@ Partial Public NotInheritable Class GrdFrm
             ' On failure with variable information showing, the preview sheet keeps its current
             ' header width. Otherwise the maximum found before the failure is returned.
             If VarInfoShowingFlag Then
-                maxWidth = get_PreviewSheet().RowHeader.Columns(0).Width
+                maxWidth = PreviewSheet.RowHeader.Columns(0).Width
             End If
         End Try
         Return maxWidth
@@ -120,8 +120,8 @@ Partial Public NotInheritable Class GrdFrm
     Public Sub SetRowHeaderWidths()
         ' One width is applied to three sheets so their row headers line up.
         Dim headerWidth As Single = FindRowHeaderWidth()
-        get_Sheet().RowHeader.Columns(0).Width = headerWidth
-        get_PreviewSheet().RowHeader.Columns(0).Width = headerWidth
+        Sheet.RowHeader.Columns(0).Width = headerWidth
+        PreviewSheet.RowHeader.Columns(0).Width = headerWidth
         GetSheetView().RowHeader.Columns(0).Width = headerWidth
         ' This sheet is sized from the row number labels only, not from the longer variable or
         ' statistic labels.
@@ -135,7 +135,7 @@ Partial Public NotInheritable Class GrdFrm
     Private Sub InitializeSheets()
         Dim columnCellType As Reporting.Values.FormattedCellType
         Dim col As Integer
-        With get_Sheet()
+        With Sheet
             .SheetName = StringTable.ReadString(201744)
             ' The data sheet takes its row count from LastRowIndex and its column count from
             ' FirstRowIndex. The preview, variable-list and statistics sheets reuse FirstRowIndex
@@ -146,13 +146,13 @@ Partial Public NotInheritable Class GrdFrm
             .Rows.Default.Height = ImageFactory.[Get](ColumnStride)
             ' Header rows are _headerHeightStep taller than data rows on every sheet.
             .ColumnHeader.Rows(0).Height = ImageFactory.[Get](ColumnStride + _headerHeightStep)
-            .ColumnHeader.Rows(0).Font = New System.Drawing.Font(get_PreviewSpread().Font, System.Drawing.FontStyle.Bold)
+            .ColumnHeader.Rows(0).Font = New System.Drawing.Font(PreviewSpread.Font, System.Drawing.FontStyle.Bold)
             .DefaultStyle.VerticalAlignment = CellVerticalAlignment.Bottom
             .ColumnHeader.DefaultStyle.Renderer = ECRHR2
             .RowHeader.DefaultStyle.Renderer = ECRHR2
             .ColumnHeader.DefaultStyle.HorizontalAlignment = CellHorizontalAlignment.Left
             .SelectionPolicy = FarPoint.Win.Spread.Model.SelectionPolicy.MultiRange
-            .DefaultStyle.Font = get_PreviewSpread().Font
+            .DefaultStyle.Font = PreviewSpread.Font
             .DefaultStyle.ForeColor = System.Drawing.Color.Black
             .AutoCalculation = False
             .AutoUpdateNotes = False
@@ -174,7 +174,7 @@ Partial Public NotInheritable Class GrdFrm
             .SheetCorner.Rows(0).Resizable = False
         End With
         ProcDataHelpers.ApplyDefaultPrintSettings(PrintSettings)
-        With get_PreviewSheet()
+        With PreviewSheet
             ' The 11 row labels use the same string IDs, in the same order, as columns 0 to 10 of
             ' the variable-list sheet below. Changing one list means changing the other.
             .RowCount = 11
@@ -198,14 +198,14 @@ Partial Public NotInheritable Class GrdFrm
             .RowHeader.DefaultStyle.HorizontalAlignment = CellHorizontalAlignment.Left
             .DefaultStyle.VerticalAlignment = CellVerticalAlignment.Bottom
             .SelectionPolicy = FarPoint.Win.Spread.Model.SelectionPolicy.MultiRange
-            .DefaultStyle.Font = get_PreviewSpread().Font
+            .DefaultStyle.Font = PreviewSpread.Font
             .DefaultStyle.ForeColor = System.Drawing.Color.Black
             .AutoCalculation = False
             .AutoUpdateNotes = False
             .DefaultStyle.CellType = LabelCells
             .ColumnHeader.DefaultStyle.Renderer = ECRHR2
             .RowHeader.DefaultStyle.Renderer = ECRHR2
-            .ColumnHeader.Rows(0).Font = New System.Drawing.Font(get_PreviewSpread().Font, System.Drawing.FontStyle.Bold)
+            .ColumnHeader.Rows(0).Font = New System.Drawing.Font(PreviewSpread.Font, System.Drawing.FontStyle.Bold)
             .ColumnHeader.Rows(0).Height = ImageFactory.[Get](ColumnStride + _headerHeightStep)
             .ColumnHeader.AutoText = HeaderAutoText.Numbers
             .DefaultStyle.CellPadding.Top = ImageFactory.[Get](_cellPaddingTop)
@@ -254,7 +254,7 @@ Partial Public NotInheritable Class GrdFrm
             .RowHeader.DefaultStyle.HorizontalAlignment = CellHorizontalAlignment.Center
             .DefaultStyle.VerticalAlignment = CellVerticalAlignment.Bottom
             .SelectionPolicy = FarPoint.Win.Spread.Model.SelectionPolicy.MultiRange
-            .DefaultStyle.Font = get_PreviewSpread().Font
+            .DefaultStyle.Font = PreviewSpread.Font
             .DefaultStyle.ForeColor = System.Drawing.Color.Black
             .AutoCalculation = False
             .AutoUpdateNotes = False
@@ -262,7 +262,7 @@ Partial Public NotInheritable Class GrdFrm
             .ColumnHeader.DefaultStyle.Renderer = ECRHR2
             .RowHeader.DefaultStyle.Renderer = ECRHR2
             .ColumnHeader.DefaultStyle.HorizontalAlignment = CellHorizontalAlignment.Left
-            .ColumnHeader.Rows(0).Font = New System.Drawing.Font(get_PreviewSpread().Font, System.Drawing.FontStyle.Bold)
+            .ColumnHeader.Rows(0).Font = New System.Drawing.Font(PreviewSpread.Font, System.Drawing.FontStyle.Bold)
             .ColumnHeader.Rows(0).Height = ImageFactory.[Get](ColumnStride + _headerHeightStep)
             .ColumnHeader.AutoText = HeaderAutoText.Numbers
             .DefaultStyle.CellPadding.Top = ImageFactory.[Get](_cellPaddingTop)
@@ -284,13 +284,13 @@ Partial Public NotInheritable Class GrdFrm
             .ColumnHeader.Visible = True
             .RowHeader.DefaultStyle.Renderer = ECRHR2
             .ColumnHeader.DefaultStyle.Renderer = ECRHR2
-            .ColumnHeader.Rows(0).Font = New System.Drawing.Font(get_PreviewSpread().Font, System.Drawing.FontStyle.Bold)
+            .ColumnHeader.Rows(0).Font = New System.Drawing.Font(PreviewSpread.Font, System.Drawing.FontStyle.Bold)
             .ColumnHeader.Rows(0).Height = ImageFactory.[Get](ColumnStride + _headerHeightStep)
             .ColumnHeader.AutoText = HeaderAutoText.Numbers
             .ColumnHeader.DefaultStyle.HorizontalAlignment = CellHorizontalAlignment.Left
             .ColumnHeader.DefaultStyle.ForeColor = System.Drawing.Color.FromArgb(0, 21, 110)
             .RowHeader.DefaultStyle.HorizontalAlignment = CellHorizontalAlignment.Left
-            .DefaultStyle.Font = get_PreviewSpread().Font
+            .DefaultStyle.Font = PreviewSpread.Font
             .DefaultStyle.BackColor = System.Drawing.Color.FromArgb(238, 242, 248)
             .RowHeader.DefaultStyle.ForeColor = System.Drawing.Color.FromArgb(0, 21, 110)
             .DefaultStyle.ForeColor = System.Drawing.Color.FromArgb(0, 21, 110)

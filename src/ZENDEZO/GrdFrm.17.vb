@@ -31,16 +31,16 @@ Partial Public NotInheritable Class GrdFrm
 
 		' *** Add columns
 		Try
-			get_Sheet().AddColumns(FirstMovedCol, NumCols)
+			Sheet.AddColumns(FirstMovedCol, NumCols)
 			For C = FirstMovedCol To LastMovedCol - 1
 				' C is the 0-based sheet index, so the cell type receives the 1-based column
 				' number C + 1.
 				ColTypeA = New Values.FormattedCellType(StringTable.ReadString(24607), C + 1)
-				get_Sheet().Columns(C).CellType = ColTypeA
-				get_Sheet().Columns(C).Editor = TextEditor
+				Sheet.Columns(C).CellType = ColTypeA
+				Sheet.Columns(C).Editor = TextEditor
 			Next
 
-			get_PreviewSheet().AddColumns(FirstMovedCol, NumCols)
+			PreviewSheet.AddColumns(FirstMovedCol, NumCols)
 			' This view lists variables as rows, so inserting data columns inserts rows here.
 			' DeleteSpreadColumns mirrors this with RemoveRows.
 			GetSheetView2().AddRows(FirstMovedCol, NumCols)
@@ -98,7 +98,7 @@ Partial Public NotInheritable Class GrdFrm
 		Dim FirstMovedRow As Integer
 		FirstMovedRow = FirstRow - 1
 		Try
-			get_Sheet().AddRows(FirstMovedRow, NumRows)
+			Sheet.AddRows(FirstMovedRow, NumRows)
 		Catch ex1 As OutOfMemoryException
 			Dim myResult = MessageBox.Show(StringTable.ReadString(424384), StringTable.ReadString(294830))
 		Catch ex2 As Exception
@@ -120,9 +120,9 @@ Partial Public NotInheritable Class GrdFrm
 		' The flag is cleared while columns are removed so that code checking it treats the form
 		' as not loaded. The saved value decides the filter pass and is restored at the end.
 		GrdFrmLoadedFlag = False
-		get_Sheet().RemoveColumns(FirstCol - 1, NumCols)
+		Sheet.RemoveColumns(FirstCol - 1, NumCols)
 		GetSheetView().RemoveColumns(FirstCol - 1, NumCols)
-		get_PreviewSheet().RemoveColumns(FirstCol - 1, NumCols)
+		PreviewSheet.RemoveColumns(FirstCol - 1, NumCols)
 		GetSheetView2().RemoveRows(FirstCol - 1, NumCols)
 		ConfigureHeaderCells()
 
@@ -156,7 +156,7 @@ Partial Public NotInheritable Class GrdFrm
 
 		' *** Deletes rows from spread
 		GlobalSettings.LastRowIndex = GlobalSettings.LastRowIndex - NumRows
-		get_Sheet().RemoveRows(FirstRow, NumRows)
+		Sheet.RemoveRows(FirstRow, NumRows)
 
 	End Sub
 
@@ -185,14 +185,14 @@ Partial Public NotInheritable Class GrdFrm
 	Private Sub ShowColumnInView(Col As Integer, ByRef SP1 As FarPoint.Win.Spread.FpSpread, ByRef SP2 As FarPoint.Win.Spread.FpSpread)
 
 		' *** Skip synchronizing when it does not apply to the data spreadsheet
-		If (SP2 Is get_Spread()) Then
+		If (SP2 Is Spread) Then
 			If (VarInfoShowingFlag = False) Then
 				Exit Sub
 			End If
 			If (SplitMode = AppEnums.DataStore.Enabled) Then
 				Exit Sub
 			End If
-		ElseIf (SP1 Is get_Spread()) AndAlso (SplitMode = AppEnums.DataStore.Enabled) Then
+		ElseIf (SP1 Is Spread) AndAlso (SplitMode = AppEnums.DataStore.Enabled) Then
 			Exit Sub
 		End If
 
@@ -219,17 +219,17 @@ Partial Public NotInheritable Class GrdFrm
 		Dim NumRows As Integer
 
 		' *** Suppress redraw
-		get_Spread().SuspendLayout()
+		Spread.SuspendLayout()
 
 		For Col = 1 To GlobalSettings.FirstRowIndex
-			NumRows = get_PreviewSheet().RowCount
+			NumRows = PreviewSheet.RowCount
 			For Row = 1 To NumRows
-				ProcDataHelpers.WriteCellValue(GetSheetView2(), Col, Row, ProcDataHelpers.GetCellValue(get_PreviewSheet(), Row, Col))
+				ProcDataHelpers.WriteCellValue(GetSheetView2(), Col, Row, ProcDataHelpers.GetCellValue(PreviewSheet, Row, Col))
 			Next Row
 		Next Col
 
 		' *** Resume layout
-		get_Spread().ResumeLayout()
+		Spread.ResumeLayout()
 
 	End Sub
 
@@ -238,7 +238,7 @@ Partial Public NotInheritable Class GrdFrm
 		' *** Set header cell spans and cell types
 		Dim SV As FarPoint.Win.Spread.SheetView
 
-		SV = get_PreviewSheet()
+		SV = PreviewSheet
 		' The spans depend on the current column and row counts, so this must run again after
 		' every insert or delete.
 		SV.Cells(10, 0).ColumnSpan = SV.ColumnCount
@@ -294,10 +294,10 @@ Partial Public NotInheritable Class GrdFrm
 			If (_activeViewKind = AppEnums.ActiveTarget.Normal) Then
 				' The cell is right-aligned only while editing, and CommitFormulaEdit sets it back
 				' to General.
-				get_Sheet().ActiveCell.HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Right
-				get_Sheet().ActiveCell.Value = GetEditorTextBox().Text
+				Sheet.ActiveCell.HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Right
+				Sheet.ActiveCell.Value = GetEditorTextBox().Text
 			Else
-				get_Spread().ActiveSheet.ActiveCell.Value = GetEditorTextBox().Text
+				Spread.ActiveSheet.ActiveCell.Value = GetEditorTextBox().Text
 			End If
 		End If
 
@@ -315,9 +315,9 @@ Partial Public NotInheritable Class GrdFrm
 			Dim snapshot As CellEditSnapshot
 			Dim targetSpread As FarPoint.Win.Spread.FpSpread
 			If (_activeViewKind = AppEnums.ActiveTarget.Normal) Then
-				targetSpread = get_PreviewSpread()
+				targetSpread = PreviewSpread
 			Else
-				targetSpread = get_Spread()
+				targetSpread = Spread
 			End If
 			Dim newValue As Object
 			Dim changedArgs As FarPoint.Win.Spread.SheetViewEventArgs
@@ -334,14 +334,14 @@ Partial Public NotInheritable Class GrdFrm
 				snapshot = New CellEditSnapshot(targetSpread.ActiveSheet, .ActiveRowIndex, .ActiveColumnIndex, newValue, _undoStateCache, StringTable.ReadString(424548) & ListSamples.Quote(GetEditorTextBox().Text, True))
 				' Both targets go through the preview spread's undo manager, and the change
 				' handlers run only if the action succeeds.
-				If (get_PreviewSpread().UndoManager.PerformUndoAction(snapshot)) Then
-					If (targetSpread Is get_Spread()) Then
-						If (targetSpread.ActiveSheet Is get_PreviewSheet()) Then
+				If (PreviewSpread.UndoManager.PerformUndoAction(snapshot)) Then
+					If (targetSpread Is Spread) Then
+						If (targetSpread.ActiveSheet Is PreviewSheet) Then
 							changedArgs = New FarPoint.Win.Spread.SheetViewEventArgs(.ActiveRowIndex, .ActiveColumnIndex, 1, 1)
-							OnCellValueChanged(get_Spread(), changedArgs)
+							OnCellValueChanged(Spread, changedArgs)
 						Else
 							rangeArgs = New FarPoint.Win.Spread.SheetViewEventArgs(.ActiveRowIndex, .ActiveColumnIndex, 1, 1)
-							OnRangeDataChanged(get_Spread(), rangeArgs)
+							OnRangeDataChanged(Spread, rangeArgs)
 						End If
 					End If
 					RefreshState()
@@ -369,25 +369,25 @@ Partial Public NotInheritable Class GrdFrm
 		Dim tip As ToolTip
 		Dim ctl As Control
 		' The panel counts as collapsed when the splitter sits at its minimum size.
-		If (get_MainSplitter().SplitterDistance = get_MainSplitter().Panel1MinSize) Then
-			get_MainSplitter().SplitterDistance = _autoSaveCounter
+		If (MainSplitter.SplitterDistance = MainSplitter.Panel1MinSize) Then
+			MainSplitter.SplitterDistance = _autoSaveCounter
 			GetHoverButtonPrimary().Image = ImageFactory.ScaleImage(ImageResources.Panel_Collapse_Dark, 1, True)
-			tip = get_HelpToolTip()
+			tip = HelpToolTip
 			ctl = GetHoverButtonPrimary()
 			ToolTipHelper.SetToolTip(tip, ctl, GlobalSettings.UpdateLinks(35))
-			SetHoverButtonPrimary(CType(ctl, RenlevoControls.ButtonNC))
-			set_HelpToolTip(tip)
+			HoverButtonPrimary = CType(ctl, RenlevoControls.ButtonNC)
+			HelpToolTip = tip
 			GetMenuItem15().Text = StringTable.ReadString(424563)
 		Else
 			' The open width is saved before collapsing so that the next expand can restore it.
-			_autoSaveCounter = get_MainSplitter().SplitterDistance
-			get_MainSplitter().SplitterDistance = get_MainSplitter().Panel1MinSize
+			_autoSaveCounter = MainSplitter.SplitterDistance
+			MainSplitter.SplitterDistance = MainSplitter.Panel1MinSize
 			GetHoverButtonPrimary().Image = ImageFactory.ScaleImage(ImageResources.Panel_Expand_Dark, 1, True)
-			tip = get_HelpToolTip()
+			tip = HelpToolTip
 			ctl = GetHoverButtonPrimary()
 			ToolTipHelper.SetToolTip(tip, ctl, GlobalSettings.UpdateLinks(34))
-			SetHoverButtonPrimary(CType(ctl, RenlevoControls.ButtonNC))
-			set_HelpToolTip(tip)
+			HoverButtonPrimary = CType(ctl, RenlevoControls.ButtonNC)
+			HelpToolTip = tip
 			GetMenuItem15().Text = StringTable.ReadString(403411)
 		End If
 		GetMenuItem15().Image = GetHoverButtonPrimary().Image
@@ -395,11 +395,11 @@ Partial Public NotInheritable Class GrdFrm
 	End Sub
 
 	Private Sub HighlightOnEnter(sender As Object, e As System.EventArgs)
-		GetPanelCurvedAlt().BackColor = Color.LightGray
+		PanelCurvedAlt.BackColor = Color.LightGray
 	End Sub
 
 	Private Sub RestoreBackColorOnLeave(sender As Object, e As System.EventArgs)
-		GetPanelCurvedAlt().BackColor = Color.FromArgb(235, 235, 235)
+		PanelCurvedAlt.BackColor = Color.FromArgb(235, 235, 235)
 	End Sub
 
 	Private Sub UpdatePanelVisibility(sender As Object, e As System.ComponentModel.CancelEventArgs)
@@ -407,7 +407,7 @@ Partial Public NotInheritable Class GrdFrm
 		Select Case _analysisSession
 			Case AppEnums.AnalysisSession.Minor
 				' A collapsed panel shows one menu item and an open panel shows the other.
-				If (get_MainSplitter().SplitterDistance = get_MainSplitter().Panel1MinSize) Then
+				If (MainSplitter.SplitterDistance = MainSplitter.Panel1MinSize) Then
 					GetMenuItemQuaternary().Visible = True
 					GetMenuItemQuinary().Visible = False
 					GetSeparatorMain().Visible = True

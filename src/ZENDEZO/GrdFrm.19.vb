@@ -112,7 +112,7 @@ Partial Public Class GrdFrm
                 End If
             End If
             FilterEvaluator.EnsureActiveRowVisible()
-            SetStatusText(get_Sheet().ActiveCell.Value)
+            SetStatusText(Sheet.ActiveCell.Value)
             Application.DoEvents()
         Catch ex As Exception
             ' Error 57 gets its own message; every other error uses the general one, both naming
@@ -135,7 +135,7 @@ Partial Public Class GrdFrm
         GrdFrmLoadedFlag = savedLoadedFlag
         UpdateFPSVIShortFlag = savedUpdateFlag
         Me.Refresh()
-        get_PreviewSpread().Focus()
+        PreviewSpread.Focus()
         ApplyFocusRenderers(AppEnums.ActiveTarget.Normal)
         Cursor.Current = Cursors.Default
         If DescStatShowingFlag Then
@@ -143,7 +143,7 @@ Partial Public Class GrdFrm
             ' view; with FirstRowIndex 3 that is columns 0, 1 and 2. Nothing is copied when it is
             ' 0 or less.
             For r = 1 To GlobalSettings.FirstRowIndex
-                GetSheetView().SetColumnWidth(r - 1, get_Sheet().GetColumnWidth(r - 1))
+                GetSheetView().SetColumnWidth(r - 1, Sheet.GetColumnWidth(r - 1))
             Next r
             RefreshDescStats(True)
         End If

@@ -22,9 +22,9 @@ Partial Public NotInheritable Class GrdFrm
         GrdFrmLoadedFlag = False
         ToolTipHelper.CreateToolTips(HelpToolTip, Me)
         If GlobalSettings.LicenseTypeCode <> 0 Then
-            GetToolButtonOne().AutoToolTip = False
+            ToolButtonOne.AutoToolTip = False
             GetToolButtonTwo().AutoToolTip = False
-            GetToolButtonThree().AutoToolTip = False
+            ToolButtonThree.AutoToolTip = False
             GetToolButtonFour().AutoToolTip = False
             GetToolButtonFive().AutoToolTip = False
         End If
@@ -35,7 +35,7 @@ Partial Public NotInheritable Class GrdFrm
             ' The splitter starts at the scaled minimum, which was just raised by one.
             MainSplitter.SplitterDistance = MainSplitter.Panel1MinSize
             MainSplitter.SplitterIncrement = ImageFactory.ScaleSize(MainSplitter.SplitterIncrement)
-            GetSpacerPanel().Height = 3
+            SpacerPanel.Height = 3
             GetPanelCurved().Height = GetPanelLegend().Height
             GetPanelCurved().Top = GetPanelLegend().Top
             GetCurvedPanelOne().Width = GetToolButtonTwo().Width * 5 + ImageFactory.ScaleWidth(6)

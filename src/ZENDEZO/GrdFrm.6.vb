@@ -46,7 +46,7 @@ Partial Public NotInheritable Class GrdFrm
                 ExecuteEditCommand(7)
             Case Menu_Edit_Clear.Name, Context_Edit_Clear.Name, Context_EditVI_Clear.Name
                 ExecuteEditCommand(5)
-            Case GetMenuItemBlankCellFilter().Name
+            Case MenuItemBlankCellFilter.Name
                 ExecuteEditCommand(34)
             Case Menu_Edit_Insert.Name ' Rows or Columns (dependent on selection.)
                 ExecuteEditCommand(3)
@@ -67,7 +67,7 @@ Partial Public NotInheritable Class GrdFrm
                 ' Unlike the other commands, a resize goes through the preview spread's
                 ' UndoManager rather than ExecuteEditCommand.
                 Dim wAction As New UndoCommand(wSetTo)
-                Dim ResizeOK = get_PreviewSpread().UndoManager.PerformUndoAction(wAction) 'Added for undo/redo as part of column/row resize actions.
+                Dim ResizeOK = PreviewSpread.UndoManager.PerformUndoAction(wAction) 'Added for undo/redo as part of column/row resize actions.
             Case Menu_Edit_Find.Name, Context_Edit_Find.Name ' Find Pop-up menu.
                 ExecuteEditCommand(6)
             Case Menu_Edit_Replace.Name, Context_Edit_Replace.Name ' Replace Pop-up menu.
@@ -126,9 +126,9 @@ Partial Public NotInheritable Class GrdFrm
             Case AppEnums.AnalysisSession.None, AppEnums.AnalysisSession.Warning, AppEnums.AnalysisSession.Unknown ' Spreadsheet grid.
                 Dim MySpread As FarPoint.Win.Spread.SheetView
                 If _activeViewKind = AppEnums.ActiveTarget.Normal Then
-                    MySpread = get_Sheet()
+                    MySpread = Sheet
                 ElseIf _activeViewKind = AppEnums.ActiveTarget.Pressed Then
-                    MySpread = get_Spread().ActiveSheet
+                    MySpread = Spread.ActiveSheet
                 ElseIf _activeViewKind = AppEnums.ActiveTarget.Disabled Then
                     MySpread = GetSheetView()
                 End If
@@ -208,11 +208,11 @@ Partial Public NotInheritable Class GrdFrm
                 ToggleActiveView()
             Case GetMenuItem23().Name
                 ToggleDescStat()
-            Case GetMenuItemFlag().Name
+            Case MenuItemFlag.Name
                 ToggleFlagAndRefresh()
-            Case GetMenuItemFive().Name
+            Case MenuItemFive.Name
                 TogglePanel()
-            Case GetMenuItemSix().Name
+            Case MenuItemSix.Name
                 ToggleSidePanel()
             Case GetMenuItem15().Name
                 ToggleFormulaPanel()
@@ -228,15 +228,15 @@ Partial Public NotInheritable Class GrdFrm
     ''' unchecked.
     ''' </summary>
     Private Sub UpdateZoomMenuChecks(ByVal sender As Object, ByVal e As System.EventArgs)
-        GetSecondaryMenu().Checked = get_PreviewSpread().ZoomFactor = 0.4F
-        GetMenuItem012().Checked = get_PreviewSpread().ZoomFactor = 0.5F
-        GetMenuItem02().Checked = get_PreviewSpread().ZoomFactor = 0.75F
-        GetMenuItem03().Checked = get_PreviewSpread().ZoomFactor = 1.0F
-        GetMenuItem042().Checked = get_PreviewSpread().ZoomFactor = 1.25F
-        GetMenuItem05().Checked = get_PreviewSpread().ZoomFactor = 1.5F
-        GetMenuItem062().Checked = get_PreviewSpread().ZoomFactor = 2.0F
-        GetMenuItem072().Checked = get_PreviewSpread().ZoomFactor = 3.0F
-        GetMenuItem08().Checked = get_PreviewSpread().ZoomFactor = 4.0F
+        SecondaryMenu.Checked = PreviewSpread.ZoomFactor = 0.4F
+        MenuItem012.Checked = PreviewSpread.ZoomFactor = 0.5F
+        MenuItem02.Checked = PreviewSpread.ZoomFactor = 0.75F
+        MenuItem03.Checked = PreviewSpread.ZoomFactor = 1.0F
+        MenuItem042.Checked = PreviewSpread.ZoomFactor = 1.25F
+        MenuItem05.Checked = PreviewSpread.ZoomFactor = 1.5F
+        MenuItem062.Checked = PreviewSpread.ZoomFactor = 2.0F
+        MenuItem072.Checked = PreviewSpread.ZoomFactor = 3.0F
+        MenuItem08.Checked = PreviewSpread.ZoomFactor = 4.0F
     End Sub
 
 #End Region

@@ -21,7 +21,7 @@ Partial Public NotInheritable Class GrdFrm
         Name = CType(sender, ToolStripMenuItem).Name
         Dim NLFrm As NameLabelFrm
         Dim VLFrm As ValueLabelFrm
-        If Name = GetMenuItem19().Name OrElse Name = Menu_Data_VariableInfo_Name.Name Then
+        If Name = MenuItem19.Name OrElse Name = Menu_Data_VariableInfo_Name.Name Then
             NLFrm = New NameLabelFrm(0, True)
             Dim response As System.Windows.Forms.DialogResult
             response = NLFrm.ShowDialog()
@@ -46,41 +46,41 @@ Partial Public NotInheritable Class GrdFrm
             Dim response As System.Windows.Forms.DialogResult
             response = VLFrm.ShowDialog()
             VLFrm.Dispose()
-        ElseIf Name = GetNoteMenuItem().Name Then
+        ElseIf Name = NoteMenuItem.Name Then
             Dim response As System.Windows.Forms.DialogResult
             response = AppHost.ActiveDataFactory.GetNoteForm().ShowDialog()
         ElseIf Name = Menu_Data_VariableInfo_Transformation.Name Then
             ' Unlike the Transformations menu entries, this passes the active column instead of 0.
             EditTransform(ProcDataHelpers.GetActiveColumnNumber(), 0)
-        ElseIf Name = GetEditNoteMenuItem().Name Then
+        ElseIf Name = EditNoteMenuItem.Name Then
             AppHost.ActiveDataFactory.GetDatabase().EditVarInfoNote()
-		ElseIf Name = GetRaven().Name Then
+		ElseIf Name = Raven.Name Then
 			Call RunGroupBySubCommand(5, CType(Me, System.Windows.Forms.Form))
-		ElseIf Name = GetSelectVariablesMenuItem().Name Then
+		ElseIf Name = SelectVariablesMenuItem.Name Then
 			Call FilterSubs(5, CType(Me, System.Windows.Forms.Form))
 		ElseIf Name = Menu_Data_Font.Name Then
 			Call ExecuteEditCommand(19)
-		ElseIf Name = GetUmber().Name Then
+		ElseIf Name = Umber.Name Then
 			Call RunGroupBySubCommand(3, CType(Me, System.Windows.Forms.Form))
-		ElseIf Name = GetVelvet().Name Then
+		ElseIf Name = Velvet.Name Then
 			Call RunGroupBySubCommand(2, CType(Me, System.Windows.Forms.Form))
-		ElseIf Name = GetSelectRowsMenuItem().Name Then
+		ElseIf Name = SelectRowsMenuItem.Name Then
 			Call FilterSubs(3, CType(Me, System.Windows.Forms.Form))
-		ElseIf Name = GetSelectColumnsMenuItem().Name Then
+		ElseIf Name = SelectColumnsMenuItem.Name Then
 			Call FilterSubs(2, CType(Me, System.Windows.Forms.Form))
-		ElseIf Name = GetSelectNonContigColumnsMenuItem().Name Then
+		ElseIf Name = SelectNonContigColumnsMenuItem.Name Then
 			Call FilterSubs(4, CType(Me, System.Windows.Forms.Form))
 		ElseIf Name = Menu_Data_Transformations_Edit.Name Then
 			EditTransform(0, 0)
 		ElseIf Name = Menu_Data_Transformations_IfThenEdit.Name Then
 			EditTransform(0, 1)
-		ElseIf Name = GetFillSeriesEditMenuItem().Name Then
+		ElseIf Name = FillSeriesEditMenuItem.Name Then
 			EditTransform(0, 2)
-		ElseIf Name = GetAutoRecalculateMenuItem().Name Then
+		ElseIf Name = AutoRecalculateMenuItem.Name Then
 			ToggleAutoRecalcTransState()
 		ElseIf Name = Menu_Data_Transformations_RecalcAll.Name Then
 			Call ExecuteEditCommand(15)
-		ElseIf Name = GetDefineValueLabelsMenuItem().Name Then
+		ElseIf Name = DefineValueLabelsMenuItem.Name Then
 			VLFrm = New ValueLabelFrm(CType(Me, System.Windows.Forms.Form))
 			Dim response As System.Windows.Forms.DialogResult
 			response = VLFrm.ShowDialog()
@@ -89,11 +89,11 @@ Partial Public NotInheritable Class GrdFrm
             ShowSortDialog()
         ElseIf Name = Menu_Data_Fill.Name Then
             Call ExecuteEditCommand(17)
-        ElseIf Name = GetRecodeMenuItem().Name Then
+        ElseIf Name = RecodeMenuItem.Name Then
 			Call ExecuteEditCommand(20)
-		ElseIf Name = GetBatchReplacementMenuItem().Name Then
+		ElseIf Name = BatchReplacementMenuItem.Name Then
 			Call ExecuteEditCommand(21)
-		ElseIf Name = GetMenuItem182().Name Then
+		ElseIf Name = MenuItem182.Name Then
 			Call ExecuteEditCommand(22)
 		ElseIf Name = Menu_Data_DataEntrySearch.Name Then
 			Dim ret As Boolean
@@ -107,7 +107,7 @@ Partial Public NotInheritable Class GrdFrm
 		VC = ProcDataHelpers.GetActiveColumnNumber()
         ' The captions embed the active column number. With column 3 active, this reads string
         ' 419391 followed by "3".
-        GetMenuItem19().Text = StringTable.ReadString(419391) & VC
+        MenuItem19.Text = StringTable.ReadString(419391) & VC
 		Menu_Data_VariableInfo.Text = StringTable.ReadString(419422) & VC & StringTable.ReadString(419439)
 		' The font item shows only while the preview grid has focus at refresh time.
 		Menu_Data_Font.Visible = PreviewSpread.ContainsFocus
@@ -129,13 +129,13 @@ Partial Public NotInheritable Class GrdFrm
         Select Case Name
             Case Menu_Help_SpreadsheetHelp.Name
                 Call HelpLauncher.OpenHelpTopic(StringTable.ReadString(419503), 0)
-            Case GetMenuItem113().Name
+            Case MenuItem113.Name
                 Call HelpLauncher.OpenHelpTopic(StringTable.ReadString(419520), 0)
-            Case GetMenuItem12().Name
+            Case MenuItem12.Name
                 Call HelpLauncher.OpenHelpTopic(StringTable.ReadString(419537), 0)
-            Case GetMenuItem133().Name
+            Case MenuItem133.Name
                 Call HelpLauncher.OpenHelpTopic(StringTable.ReadString(419554), 0)
-            Case GetMenuItem14().Name
+            Case MenuItem14.Name
                 Call HelpLauncher.OpenHelpTopic(StringTable.ReadString(397325), 0)
         End Select
     End Sub

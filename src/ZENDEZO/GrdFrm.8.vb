@@ -53,7 +53,7 @@ Private Sub OnContextMenuItemClick(ByVal eventSender As System.Object, ByVal eve
             
             Case Context_Edit_Undo.Name, Context_EditVI_Undo.Name, Context_Formula_Undo.Name, Context_FPSDS_Undo.Name
                 Menu_Edit_Undo.PerformClick()
-            Case GetMenuItemSlot13().Name, GetMenuItemSlot15().Name, GetMenuItemTertiary().Name, GetFirstMenuItem().Name
+            Case GetMenuItemSlot13().Name, GetMenuItemSlot15().Name, GetMenuItemTertiary().Name, FirstMenuItem.Name
                 GetMenuItemSlot12().PerformClick()
             Case Context_Edit_Cut.Name, Context_EditVI_Cut.Name, Context_Formula_Cut.Name
                 Menu_Edit_Cut.PerformClick()
@@ -81,7 +81,7 @@ Private Sub OnContextMenuItemClick(ByVal eventSender As System.Object, ByVal eve
                 Menu_Edit_Replace.PerformClick()
             ' Several context items all open the variable name dialog; no item here opens any
             ' other variable-info field.
-            Case GetMenuItem162().Name, GetMenuItem153().Name, GetMenuItemB().Name
+            Case MenuItem162.Name, MenuItem153.Name, MenuItemB.Name
                 Menu_Data_VariableInfo_Name.PerformClick()
             Case Context_Edit_VarInfo_Name.Name
                 Menu_Data_VariableInfo_Name.PerformClick()
@@ -93,22 +93,22 @@ Private Sub OnContextMenuItemClick(ByVal eventSender As System.Object, ByVal eve
                 Menu_Data_VariableInfo_Format.PerformClick()
             Case Context_Edit_VarInfo_ValueLabels.Name
                 Menu_Data_VariableInfo_ValueLabel.PerformClick()
-            Case GetMenuItem122().Name
-                GetVariableInfoItem5().PerformClick()
+            Case MenuItem122.Name
+                VariableInfoItem5.PerformClick()
             Case Context_Edit_VarInfo_Transformation.Name
                 Menu_Data_VariableInfo_Transformation.PerformClick()
-            Case GetMenuItem13().Name
-                GetVariableInfoItem7().PerformClick()
-            Case GetSable().Name
-                GetRaven().PerformClick()
-            Case GetMenuItem142().Name
-                GetVariableInfoItem9().PerformClick()
+            Case MenuItem13.Name
+                VariableInfoItem7.PerformClick()
+            Case Sable.Name
+                Raven.PerformClick()
+            Case MenuItem142.Name
+                VariableInfoItem9.PerformClick()
             Case GetMenuItemSlot14().Name
                 ' With SplitMode Disabled the variable-info fields run down the rows of the
                 ' preview sheet. Otherwise they run across the columns of the second sheet view.
                 ' The active row or column chooses which field to edit.
                 If SplitMode = AppEnums.DataStore.Disabled Then
-                    i = get_PreviewSheet().ActiveRowIndex
+                    i = PreviewSheet.ActiveRowIndex
                 Else
                     i = GetSheetView2().ActiveColumnIndex
                 End If
@@ -126,15 +126,15 @@ Private Sub OnContextMenuItemClick(ByVal eventSender As System.Object, ByVal eve
                     Case 4
                         Menu_Data_VariableInfo_ValueLabel.PerformClick()
                     Case 5
-                        GetVariableInfoItem5().PerformClick()
+                        VariableInfoItem5.PerformClick()
                     Case 6
                         Menu_Data_VariableInfo_Transformation.PerformClick()
                     Case 7
-                        GetVariableInfoItem7().PerformClick()
+                        VariableInfoItem7.PerformClick()
                     Case 8
-                        GetRaven().PerformClick()
+                        Raven.PerformClick()
                     Case 9
-                        GetVariableInfoItem9().PerformClick()
+                        VariableInfoItem9.PerformClick()
                     Case 10
                         FilterSubs(6, Me)
                     ' Unmatched indexes are ignored on purpose, so clicking outside the field
@@ -143,30 +143,30 @@ Private Sub OnContextMenuItemClick(ByVal eventSender As System.Object, ByVal eve
                 End Select
             Case Context_Edit_Font.Name
                 Menu_Data_Font.PerformClick()
-            Case GetContextItem1().Name
-                GetMenuTarget1().PerformClick()
-            Case GetContextItem2().Name, GetMenuItemPrimary().Name
-                GetMenuTarget2().PerformClick()
-            Case GetContextItem3().Name, GetMenuItemSecondary().Name
-                GetMenuTarget3().PerformClick()
-            Case GetYarrow().Name
-                GetUmber().PerformClick()
-            Case GetZephyr().Name, GetAmber().Name
-                GetVelvet().PerformClick()
+            Case ContextItem1.Name
+                MenuTarget1.PerformClick()
+            Case ContextItem2.Name, GetMenuItemPrimary().Name
+                MenuTarget2.PerformClick()
+            Case ContextItem3.Name, GetMenuItemSecondary().Name
+                MenuTarget3.PerformClick()
+            Case Yarrow.Name
+                Umber.PerformClick()
+            Case Zephyr.Name, GetAmber().Name
+                Velvet.PerformClick()
             Case Context_Edit_Transformations_Edit.Name
                 Menu_Data_Transformations_Edit.PerformClick()
             Case Context_Edit_Transformations_IfThenEdit.Name
                 Menu_Data_Transformations_IfThenEdit.PerformClick()
-            Case GetContextItem4().Name
-                GetMenuTarget4().PerformClick()
-            Case GetContextItem5().Name
-                GetMenuTarget5().PerformClick()
+            Case ContextItem4.Name
+                MenuTarget4.PerformClick()
+            Case ContextItem5.Name
+                MenuTarget5.PerformClick()
             Case Context_Edit_Transformations_RecalcAll.Name
                 Menu_Data_Transformations_RecalcAll.PerformClick()
             Case GetMenuItemSlot16().Name
-                GetMenuTarget6().PerformClick()
-            Case GetContextItem7().Name
-                GetMenuTarget7().PerformClick()
+                MenuTarget6.PerformClick()
+            Case ContextItem7.Name
+                MenuTarget7.PerformClick()
             Case Context_Edit_Insert.Name, Context_EditVI_Insert.Name, Context_FPSDS_Insert.Name
                 Menu_Edit_Insert.PerformClick()
             Case Context_Edit_Delete.Name, Context_EditVI_Delete.Name, Context_FPSDS_Delete.Name
@@ -185,11 +185,11 @@ Private Sub OnContextMenuItemClick(ByVal eventSender As System.Object, ByVal eve
                 Menu_Edit_ConditionalSearch.PerformClick()
             Case Context_Edit_DataEntrySearch.Name
                 Menu_Data_DataEntrySearch.PerformClick()
-            Case GetMenuItemE().Name
+            Case MenuItemE.Name
                 GetMenuItem23().PerformClick()
-            Case GetMenuItemC().Name
+            Case MenuItemC.Name
                 GetMenuItemThree().PerformClick()
-            Case GetMenuItemD().Name, GetMenuItemF().Name
+            Case MenuItemD.Name, MenuItemF.Name
                 ' Throws InvalidCastException if GetOrangeButton returns anything other than a
                 ' Button.
                 CType(GetOrangeButton(), System.Windows.Forms.Button).PerformClick()

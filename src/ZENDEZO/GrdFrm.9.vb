@@ -26,7 +26,7 @@ Partial Public NotInheritable Class GrdFrm
 				If ConfirmSaveChanges() = 0 Then
 					ResetFileInfo()
 					ResetWorkbook()
-					Dim e1 As Boolean = get_PreviewSpread().Focus()
+					Dim e1 As Boolean = PreviewSpread.Focus()
 					HelpCode = 5002
 					ImportSpecParser.ReportStatus(HelpCode)
 				End If

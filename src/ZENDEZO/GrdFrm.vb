@@ -532,14 +532,6 @@ Partial Public NotInheritable Class GrdFrm
     Friend _loadEndTicks As Long
 
     ''' <summary>
-    ''' WithEvents fields are properties in VB. Assigning a new instance moves every Handles-bound
-    ''' handler from the old object to the new one, and assigning Nothing detaches them all.
-    ''' </summary>
-    Friend WithEvents RecentList As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents FavoritesList As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents CurrentsList As System.Windows.Forms.ContextMenuStrip
-
-    ''' <summary>
     ''' Delegate equality compares target and method. RemoveHandler therefore detaches using either
     ''' this stored delegate or a fresh AddressOf to the same method on the same instance.
     ''' </summary>

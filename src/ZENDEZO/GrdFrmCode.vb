@@ -235,7 +235,7 @@ Partial Public Class GrdFrm
             LastMessage = HelpToolTip
             TmpCell = GetOrangeButtonSeven()
             ToolTipHelper.SetToolTip(LastMessage, TmpCell, Extra)
-            SetClickSubscribedOrangeButton(CType(TmpCell, RenlevoControls.ButtonOrange))
+            ClickSubscribedOrangeButton = CType(TmpCell, RenlevoControls.ButtonOrange)
             HelpToolTip = LastMessage
         End If
     End Sub
@@ -248,7 +248,7 @@ Partial Public Class GrdFrm
     ''' Shows the count of non-empty rows and columns of the data sheet.
     ''' </summary>
     Friend Sub UpdateCountLabel()
-        GetLabel01().Text = StringTable.ReadString(423503) & Sheet.NonEmptyRowCount &
+        Label01.Text = StringTable.ReadString(423503) & Sheet.NonEmptyRowCount &
             StringTable.ReadString(423524) & Sheet.NonEmptyColumnCount
 
     End Sub

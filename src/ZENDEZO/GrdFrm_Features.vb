@@ -7,14 +7,14 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class GrdFrm
 	Inherits System.Windows.Forms.Form
 
-	Public WithEvents Menu_File, Menu_File_New, Menu_File_Open, Menu_File_PrinterSetup, Menu_File_PrintSetup, Menu_File_Print, Menu_File_Save, Menu_File_SaveAs, Menu_File_Exit, Menu_File_Last1, Menu_File_Last2, Menu_File_Last3, Menu_File_Last4, Menu_File_Last5, Menu_File_Last6, Menu_File_Last7, Menu_File_Last8, Menu_Edit, Menu_Window_Spreadsheet, Menu_Help, Menu_Help_PurchaseInfo As ToolStripMenuItem
-	Public WithEvents Menu_File_OpenExample, Menu_Help_DemoVideo, Menu_Help_FeaturesVideo, Menu_File_Merge As ToolStripMenuItem
+	Public WithEvents Menu_File As ToolStripMenuItem
+	Public WithEvents Menu_File_OpenExample As ToolStripMenuItem
 
 	Private Sub InitializeMenus()
 		Dim item As Integer
 		Dim Ctl As ToolStripItem
 
-		get_MainMenu().ImageScalingSize = New Size(16, 16)
+		MainMenu.ImageScalingSize = New Size(16, 16)
 
 		' Index 0 stays Nothing so the eight recent-file items sit at 1 to 8, matching their Last1
 		' to Last8 names.
@@ -38,7 +38,7 @@ Partial Public NotInheritable Class GrdFrm
 			' distinct.
 			_favoritesMenuItems(item) = New ToolStripMenuItem(StringTable.ReadString(265808) & item)
 			_favoritesMenuItems(item).Name = StringTable.ReadString(268117) & item
-			GetMenuItem173().DropDownItems.Add(_favoritesMenuItems(item))
+			MenuItem173.DropDownItems.Add(_favoritesMenuItems(item))
 		Next item
 
 		_favoritesMenuItems(1).Image = ImageResources.File_OpenLast
@@ -51,27 +51,27 @@ Partial Public NotInheritable Class GrdFrm
 			AttachClickHandlers(Ctl, MenuHelpers.MenuClickKind.EditItems)
 		Next Ctl
 
-		For Each Ctl In GetMenuItemOne().DropDownItems
+		For Each Ctl In MenuItemOne.DropDownItems
 			AttachClickHandlers(Ctl, MenuHelpers.MenuClickKind.ViewItems)
 		Next Ctl
 
-		For Each Ctl In GetMenuItem18().DropDownItems
+		For Each Ctl In MenuItem18.DropDownItems
 			AttachClickHandlers(Ctl, MenuHelpers.MenuClickKind.ToolsItems)
 		Next Ctl
 
-		For Each Ctl In GetContextMenuMain().Items
+		For Each Ctl In ContextMenuMain.Items
 			AttachClickHandlers(Ctl, MenuHelpers.MenuClickKind.ContextItems)
 		Next Ctl
 
-		For Each Ctl In GetEditContextMenu().Items
+		For Each Ctl In editContextMenu.Items
 			AttachClickHandlers(Ctl, MenuHelpers.MenuClickKind.ContextItems)
 		Next Ctl
 
-		For Each Ctl In GetVarInfoContextMenu().Items
+		For Each Ctl In VarInfoContextMenu.Items
 			AttachClickHandlers(Ctl, MenuHelpers.MenuClickKind.ContextItems)
 		Next Ctl
 
-		For Each Ctl In GetContextMenu().Items
+		For Each Ctl In ContextMenu1.Items
 			AttachClickHandlers(Ctl, MenuHelpers.MenuClickKind.ContextItems)
 		Next Ctl
 
@@ -81,14 +81,14 @@ Partial Public NotInheritable Class GrdFrm
 		HelpMenuHandlers.AttachMenuHandlers(Me)
 
 		Me.Menu_Window_Spreadsheet.Visible = False
-		GetSeparator04().Visible = False
+		Separator04.Visible = False
 
 		For Each Ctl In Menu_Help.DropDownItems
 			AttachClickHandlers(Ctl, MenuHelpers.MenuClickKind.HelpItems)
 		Next Ctl
 
 		' These two items are shown only under the Test licence kind.
-		get_ClickMenuItem().Visible = GlobalSettings.CurrentProjectInfo.LicenseKind = Licensing.myLicense.Test
+		ClickMenuItem.Visible = GlobalSettings.CurrentProjectInfo.LicenseKind = Licensing.myLicense.Test
 
 		GetTextBox().Visible = GlobalSettings.CurrentProjectInfo.LicenseKind = Licensing.myLicense.Test
 
@@ -127,7 +127,7 @@ Partial Public NotInheritable Class GrdFrm
 
 				FileSubs(21)
 
-			Case get_MenuItemSlotB().Name, get_MenuItemSlotC().Name, get_MenuItemSlotE().Name, GetMenuItemSlot1().Name, GetMenuItemSlot2().Name, get_MenuItemSlotD().Name
+			Case MenuItemSlotB.Name, MenuItemSlotC.Name, MenuItemSlotE.Name, MenuItemSlot1.Name, MenuItemSlot2.Name, MenuItemSlotD.Name
 
 				' The last part of the split item name becomes the upper-cased, trimmed file name.
 				SplitIndex = SeriesModule.SplitByAnyChar(CType(d, ToolStripMenuItem).Name, StringTable.ReadString(78470), SplitFName)
@@ -149,21 +149,21 @@ Partial Public NotInheritable Class GrdFrm
 				FileSubs(11)
 			Case Menu_File_SaveAs.Name
 				FileSubs(12)
-			Case GetMenuItem163().Name
+			Case MenuItem163.Name
 				FileSubs(13)
-			Case GetMenuItemSlot12().Name, GetMenuItemSlot5().Name, GetMenuItemSlot8().Name, GetMenuItemSlot9().Name, GetMenuItemSlot7().Name, GetMenuItemSlot6().Name, GetMenuItemSlot10().Name, GetMenuItemSlot11().Name, GetMenuItemSlot3().Name, GetMenuItemSlot4().Name
+			Case GetMenuItemSlot12().Name, MenuItemSlot5.Name, MenuItemSlot8.Name, MenuItemSlot9.Name, MenuItemSlot7.Name, MenuItemSlot6.Name, MenuItemSlot10.Name, MenuItemSlot11.Name, MenuItemSlot3.Name, MenuItemSlot4.Name
 				SplitIndex = SeriesModule.SplitByAnyChar(CType(d, ToolStripMenuItem).Name, StringTable.ReadString(78470), SplitFName)
 				_currentFilePath = Trim(UCase(SplitFName(SplitIndex)))
 
 				FileSubs(14)
 
-			Case GetMenuItem02().Name, GetMenuItem032().Name, GetMenuItem06().Name, GetMenuItem07().Name, GetMenuItem052().Name, GetMenuItem04().Name, GetMenuItem082().Name, GetMenuItem09().Name, GetMenuItem01().Name, GetMenuItem022().Name
+			Case MenuItem02.Name, MenuItem032.Name, MenuItem06.Name, MenuItem07.Name, MenuItem052.Name, MenuItem04.Name, MenuItem082.Name, MenuItem09.Name, MenuItem01.Name, MenuItem022.Name
 				SplitIndex = SeriesModule.SplitByAnyChar(CType(d, ToolStripMenuItem).Name, StringTable.ReadString(78470), SplitFName)
 				_currentFilePath = Trim(UCase(SplitFName(SplitIndex)))
 
 				FileSubs(15)
 
-			Case GetFileExportToRMenuItem().Name, GetFileExportSubsetToRMenuItem().Name
+			Case FileExportToRMenuItem.Name, FileExportSubsetToRMenuItem.Name
 				FileSubs(51)
 
 			Case Menu_File_Merge.Name
@@ -179,10 +179,10 @@ Partial Public NotInheritable Class GrdFrm
 				FileSubs(18)
 
 			' This file-menu item runs edit command 30 rather than a FileSubs code.
-			Case GetMenuItemTwo().Name
+			Case MenuItemTwo.Name
 				ExecuteEditCommand(30)
 
-			Case GetPurchaseMenuItem().Name
+			Case PurchaseMenuItem.Name
 				FileSubs(19)
 
 			Case Menu_File_Exit.Name

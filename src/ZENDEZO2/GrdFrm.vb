@@ -45,8 +45,6 @@ Partial Public NotInheritable Class GrdFrm
     Friend WithEvents _helpVideosFiltersItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _helpVideosDataFillToolItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _purchaseButton As RenlevoControls.ButtonOrange
-    Public WithEvents Menu_Edit_CopyWithFilter As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Context_Edit_CopyWithFilter As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _dataContrastsItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _separator79 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents _toolsBoxCoxItem As System.Windows.Forms.ToolStripMenuItem
@@ -60,11 +58,6 @@ Partial Public NotInheritable Class GrdFrm
     ''' RunWorkerCompleted are raised back on that thread.
     ''' </summary>
     Friend WithEvents _autosaveWorker As System.ComponentModel.BackgroundWorker
-    ''' <summary>
-    ''' A Windows Forms timer ticks through the message loop on the UI thread. Its Tick handler
-    ''' never runs concurrently with other UI events, and a long tick freezes the window.
-    ''' </summary>
-    Friend WithEvents _autoSaveTimer As System.Windows.Forms.Timer
     Friend WithEvents _fpsDsSpread As FarPoint.Win.Spread.FpSpread
     ''' <summary>
     ''' This sheet is held separately from the spread that hosts it. If the spread's sheets are
@@ -77,7 +70,6 @@ Partial Public NotInheritable Class GrdFrm
     Friend WithEvents _separator143 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents _viewDescStatItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _descStatOpenCurvedPanel As RenlevoControls.PanelCurvedNC
-    Friend WithEvents _descStatCloseButton As RenlevoControls.ButtonNC
 End Class
 
 End Namespace
