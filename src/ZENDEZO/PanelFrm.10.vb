@@ -20,15 +20,15 @@ Partial Public NotInheritable Class PanelFrm
 
         Dim MenuCaption As String = CType(sender, ToolStripMenuItem).Name
         Select Case MenuCaption
-            Case GetMenuItem56().Name
+            Case MenuItem56.Name
                 GrdFrm.FilterSubs(3, Me)
-            Case GetMenuItem60().Name
+            Case MenuItem60.Name
                 GrdFrm.FilterSubs(2, Me)
             Case GetMenuItem62().Name
                 GrdFrm.FilterSubs(4, Me)
-            Case GetMenuItem66().Name
+            Case MenuItem66.Name
                 GrdFrm.RunGroupBySubCommand(3, Me)
-            Case GetMenuItem70().Name
+            Case MenuItem70.Name
                 GrdFrm.RunGroupBySubCommand(2, Me)
 
         End Select
@@ -38,16 +38,16 @@ Partial Public NotInheritable Class PanelFrm
     Private Sub OnViewMenuOpening(ByVal sender As Object, ByVal e As EventArgs)
         ' The check marks reflect the stored values at the moment the menu opens; any nonzero
         ' value counts as checked.
-        GetMenuItem20().Checked = GlobalSettings.SampleSizeCombined <> 0
-        GetMenuItem21().Checked = GlobalSettings.LegendFontSize <> 0
+        MenuItem20.Checked = GlobalSettings.SampleSizeCombined <> 0
+        MenuItem21.Checked = GlobalSettings.LegendFontSize <> 0
     End Sub
 
     Private Sub UpdateFilterMenuState(ByVal sender As Object, ByVal e As EventArgs)
-        GetMenuItem60().Checked = GrdFrm._groupByDefinition.FilterON
+        MenuItem60.Checked = GrdFrm._groupByDefinition.FilterON
         GetMenuItem62().Checked = GrdFrm._groupByDefinition.FreezeSubsetON
         ' The freeze-subset item can only be used while the filter is on.
         GetMenuItem62().Enabled = GrdFrm._groupByDefinition.FilterON
-        GetMenuItem70().Checked = GrdFrm._groupBy.GroupByON
+        MenuItem70.Checked = GrdFrm._groupBy.GroupByON
     End Sub
 
     Private Sub OnHelpMenuClick(ByVal sender As Object, ByVal e As EventArgs)
@@ -61,7 +61,7 @@ Partial Public NotInheritable Class PanelFrm
             Case Menu_Help_LoadExample.Name
                 ' Load Example is forwarded to another menu item, so its behavior lives in that
                 ' item's handler.
-                GetMenuItemSecondary().PerformClick()
+                MenuItemSecondary.PerformClick()
             Case Menu_Help_ThisProc.Name
                 HelpLauncher.OpenHelpForEntry(ProcIdNum, HelpLauncher.HelpMode.Plain)
 
@@ -177,11 +177,11 @@ Partial Public NotInheritable Class PanelFrm
         ' Panel visibility and the menu check mark are always set together, so they can't drift
         ' apart.
         If GlobalSettings.TrialDaysLeft = 1 Then
-            GetPanelBottom().Visible = True
-            GetMenuItemFifth().Checked = True
+            PanelBottom.Visible = True
+            MenuItemFifth.Checked = True
         Else
-            GetPanelBottom().Visible = False
-            GetMenuItemFifth().Checked = False
+            PanelBottom.Visible = False
+            MenuItemFifth.Checked = False
         End If
 
     End Sub
@@ -242,7 +242,7 @@ Partial Public NotInheritable Class PanelFrm
         GetOrangeButton15().Image = ImageFactory.ResizeImage(GetOrangeButton15().Image, 1, True)
         GetOrangeButton14().Image = ImageFactory.ResizeImage(GetOrangeButton14().Image, 1, True)
         GetOrangeButton13().Image = ImageFactory.ResizeImage(GetOrangeButton13().Image, 1, True)
-        GetCustomPopup40().Image = ImageFactory.ResizeImage(GetCustomPopup40().Image, 1, True)
+        CustomPopup40.Image = ImageFactory.ResizeImage(CustomPopup40.Image, 1, True)
 
         ' The filter and group-by buttons always get their active images at 0.7 scale, replacing
         ' any designer image.
@@ -284,26 +284,26 @@ Partial Public NotInheritable Class PanelFrm
                     GetHelpMenuItem().PerformClick()
                 Case GetRedButton().Name
                     GetMenuItemPrimary().PerformClick()
-                Case GetPrintButton().Name
-                    GetHomeMenuItem().PerformClick()
-                Case GetSaveButton().Name
-                    GetRecentMenuItem().PerformClick()
-                Case GetUndoButton().Name
+                Case PrintButton.Name
+                    HomeMenuItem.PerformClick()
+                Case SaveButton.Name
+                    RecentMenuItem.PerformClick()
+                Case UndoButton.Name
                     Menu_Window_PASSHome.PerformClick()
-                Case GetRedoButton().Name
+                Case RedoButton.Name
                     Menu_Window_Output.PerformClick()
                 Case GetOrangeButton14().Name
                     Menu_Help_ThisProc.PerformClick()
                 Case GetOrangeButton13().Name
-                    GetMenuItem3().PerformClick()
+                    MenuItem3.PerformClick()
                 Case GetOrangeButton15().Name
-                    GetMenuItemFourth().PerformClick()
-                Case GetExitButton().Name
+                    MenuItemFourth.PerformClick()
+                Case ExitButton.Name
                     Menu_Window_Spreadsheet.PerformClick()
-                Case GetCloseButton().Name
+                Case CloseButton.Name
                     Menu_Window_OutputGallery.PerformClick()
-                Case GetOkButton().Name
-                    GetEditMenuItem().PerformClick()
+                Case OkButton.Name
+                    EditMenuItem.PerformClick()
                 ' These call GrdFrm directly with the same codes that menu items 56 and 66 pass,
                 ' so the button and the menu act the same.
                 Case GetButton50().Name

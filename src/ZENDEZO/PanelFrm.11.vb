@@ -22,7 +22,7 @@ Partial Public NotInheritable Class PanelFrm
 
         ' Only direct children of Panel3 and buttons one Panel level deeper are wired. Buttons
         ' nested more deeply get no handlers and keep their original image.
-        For Each CurrentControl As Control In GetPanel3().Controls
+        For Each CurrentControl As Control In Panel3.Controls
 
             If TypeOf CurrentControl Is System.Windows.Forms.Button Then
 
@@ -74,8 +74,8 @@ Partial Public NotInheritable Class PanelFrm
 
         ' ProcIdNum must be a valid index into ProcedureEntries. A nonzero flag shows the matching
         ' help button.
-        GetOrangeButton9().Visible = (GlobalSettings.ProcedureEntries(ProcIdNum).ConstRequiresDataHelp <> 0)
-        GetOrangeButton10().Visible = (GlobalSettings.ProcedureEntries(ProcIdNum).ConstRequiresLaunchHelp <> 0)
+        OrangeButton9.Visible = (GlobalSettings.ProcedureEntries(ProcIdNum).ConstRequiresDataHelp <> 0)
+        OrangeButton10.Visible = (GlobalSettings.ProcedureEntries(ProcIdNum).ConstRequiresLaunchHelp <> 0)
         ' The video button is hidden when the help target is Home.
         GetButtonOrange01().Visible = (GlobalSettings.ProcedureEntries(ProcIdNum).HelpTargetKind <> HelpMenuHandlers.HelpTarget.Home)
 
@@ -91,11 +91,11 @@ Partial Public NotInheritable Class PanelFrm
             ' name. Buttons 1 and 4 deliberately start the same guide.
             Select Case DirectCast(sender, Button).Name
 
-                Case GetOrangeButton11().Name
+                Case OrangeButton11.Name
                     Menu_Help_ThisProc.PerformClick()
 
                 Case GetOrangeButton1().Name,
-                     GetOrangeButton4().Name
+                     OrangeButton4.Name
                     Menu_Help_GuideMe_Start.PerformClick()
 
                 Case GetOrangeButton2().Name
@@ -104,38 +104,38 @@ Partial Public NotInheritable Class PanelFrm
                 Case GetOrangeButton3().Name
                     Menu_Help_GuideMe_Backward.PerformClick()
 
-                Case GetOrangeButton10().Name
+                Case OrangeButton10.Name
                     HelpLauncher.OpenHelpForEntry(ProcIdNum, HelpLauncher.HelpTables.Dated)
                     Exit Select
 
-                Case GetOrangeButton9().Name
+                Case OrangeButton9.Name
                     HelpLauncher.OpenHelpForEntry(ProcIdNum, HelpLauncher.HelpTables.Timed)
                     Exit Select
 
-                Case GetOrangeButton8().Name
+                Case OrangeButton8.Name
                     Menu_Help_LoadExample.PerformClick()
 
-                Case GetButtonOrange03().Name
+                Case ButtonOrange03.Name
                     AppHost.ActiveDataFactory.GetActiveForm().Menu_File_OpenExample.PerformClick()
 
                 Case GetButtonOrange01().Name
                     Menu_Help_Videos_ThisProcVideo.PerformClick()
 
-                Case GetOrangeButton7().Name
-                    GetMenuItem01().PerformClick()
+                Case OrangeButton7.Name
+                    MenuItem01.PerformClick()
 
-                Case GetButtonOrange02().Name
-                    GetMenuItem05().PerformClick()
+                Case ButtonOrange02.Name
+                    MenuItem05.PerformClick()
 
-                Case GetOrangeButton6().Name
-                    GetMenuItem02().PerformClick()
+                Case OrangeButton6.Name
+                    MenuItem02.PerformClick()
 
-                Case GetOrangeButton5().Name
+                Case OrangeButton5.Name
                     Menu_Help_MoreHelp_QuickStart.PerformClick()
 
             End Select
 
-            GetPanel3().Focus()
+            Panel3.Focus()
         End If
 
     End Sub
@@ -226,7 +226,7 @@ Partial Public NotInheritable Class PanelFrm
             _isDirty = False
 
             Dim tPopup As New ToolbarPopupFrm(ToolbarPopupFrm.PopupState.More, Me)
-            GetCustomPopup40().ShowPopup(Me, tPopup)
+            CustomPopup40.ShowPopup(Me, tPopup)
         End If
 
     End Sub
@@ -245,7 +245,7 @@ Partial Public NotInheritable Class PanelFrm
             ' The option is applied only when UseDpiScaling is set and the license is Test. The
             ' checkbox maps to MaxFontCount 1 or 0, which is stored as a string setting.
             If GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test Then
-                If GetDocumentationCheckBox().Checked Then
+                If DocumentationCheckBox.Checked Then
                     GlobalSettings.MaxFontCount = 1
                 Else
                     GlobalSettings.MaxFontCount = 0
@@ -281,7 +281,7 @@ Partial Public NotInheritable Class PanelFrm
         GetSplitContainer1().TabStop = bCollapse
         _isHelpVisible = bCollapse
 
-        GetMenuItem04().Checked = bCollapse
+        MenuItem04.Checked = bCollapse
         If bCollapse Then
             If UseDpiScaling Then
                 GetButton1().Image = ImageFactory.GetLightImage(ImageResources.Panel_Collapse_Light, 1, True)
@@ -291,7 +291,7 @@ Partial Public NotInheritable Class PanelFrm
             ' Expanded state: with Get(37)=h, Panel9 is h minus Get(6). The collapsed branch below
             ' uses Get(32) plus Get(5) instead.
             GetCurvedPanel4().Height = ImageFactory.Get(37)
-            GetPanel9().Height = GetCurvedPanel4().Height - ImageFactory.Get(6)
+            Panel9.Height = GetCurvedPanel4().Height - ImageFactory.Get(6)
         Else
             If UseDpiScaling Then
                 GetButton1().Image = ImageFactory.GetLightImage(ImageResources.Panel_Expand_Light, 1, True)
@@ -299,7 +299,7 @@ Partial Public NotInheritable Class PanelFrm
                 GetButton1().Image = ImageFactory.GetLightImage(ImageResources.Panel_Expand_Dark, 1, True)
             End If
             GetCurvedPanel4().Height = ImageFactory.Get(32)
-            GetPanel9().Height = GetCurvedPanel4().Height + ImageFactory.Get(5)
+            Panel9.Height = GetCurvedPanel4().Height + ImageFactory.Get(5)
         End If
 
         Dim tip As ToolTip = GetToolTip2()
@@ -308,7 +308,7 @@ Partial Public NotInheritable Class PanelFrm
         ToolTipHelper.SetResourceImageWithToolTip(tip, tipControl, CStr(If(bCollapse, 45, 44)))
         ' The control is written back through the setters after the helper has modified it. The
         ' cast requires it to still be a ButtonNC.
-        SetButton1(CType(tipControl, ButtonNC))
+        Button1 = CType(tipControl, ButtonNC)
         SetToolTip4(tip)
 
     End Sub
@@ -358,7 +358,7 @@ Partial Public NotInheritable Class PanelFrm
         ' so they stay in agreement.
         GetContentPanel().Visible = bVisible
         _isPanelVisible = bVisible
-        GetMenuItemFourth().Checked = bVisible
+        MenuItemFourth.Checked = bVisible
 
         Dim contentPanel As Panel
         If bVisible Then
@@ -376,7 +376,7 @@ Partial Public NotInheritable Class PanelFrm
         Dim tipControl As Control = GetOrangeButton15()
         ' The tooltip text differs for the shown and hidden states.
         ToolTipHelper.SetResourceImageWithToolTip(tip, tipControl, If(bVisible, StringTable.ReadString(279826), StringTable.ReadString(279791)))
-        SetOrangeButton15(CType(tipControl, ButtonOrange))
+        OrangeButton15 = CType(tipControl, ButtonOrange)
         SetToolTip4(tip)
 
     End Sub
@@ -451,7 +451,7 @@ Partial Public NotInheritable Class PanelFrm
                 LayoutPanel1(ClickedTabIndex).Focus()
 
                 ' Change the on-board label to be the text of the clicked tab.
-                GetTitleLabel().Text = TabButton1(ClickedTabIndex).Text
+                TitleLabel.Text = TabButton1(ClickedTabIndex).Text
 
                 Dim ctr As Integer
                 ' All other layout panels are disabled, so only the active tab's panel takes

@@ -228,7 +228,7 @@ Partial Public NotInheritable Class PanelFrm
 
     Private Sub OnEditingStarted(ByVal sender As Object, ByVal e As System.EventArgs)
         ' The same menu serves in-cell editing, where the editor's own menu would show otherwise.
-        CType(sender, FarPoint.Win.Spread.FpSpread).EditingControl.ContextMenuStrip = GetContextMenu01()
+        CType(sender, FarPoint.Win.Spread.FpSpread).EditingControl.ContextMenuStrip = Context_Edit_Spreadsheet
 
         ' Undo stays off until the editor reports a change through OnEditorNotify.
         GetMenuItem11().Enabled = False
@@ -255,11 +255,11 @@ Partial Public NotInheritable Class PanelFrm
 
             With FPED
                 Select Case CType(sender, ToolStripMenuItem).Name
-                    Case GetMenuItem13().Name
+                    Case MenuItem13.Name
                         .Cut()
-                    Case GetMenuItem142().Name
+                    Case MenuItem142.Name
                         .Copy()
-                    Case GetMenuItem15().Name
+                    Case MenuItem15.Name
                         .Paste()
                     Case GetMenuItem11().Name
                         .Undo()
@@ -269,24 +269,24 @@ Partial Public NotInheritable Class PanelFrm
 
         Else
             Select Case CType(sender, ToolStripMenuItem).Name
-                Case GetMenuItem13().Name
+                Case MenuItem13.Name
                     ' Cut, paste and clear go through the UndoManager so they can be undone. Copy
                     ' changes no cells, so it is called directly.
                     Dim cut As New FarPoint.Win.Spread.UndoRedo.ClipboardCutUndoAction
                     Spreadsheet(_panelOffsetX).UndoManager.PerformUndoAction(cut)
-                Case GetMenuItem142().Name
+                Case MenuItem142.Name
                     Spreadsheet(_panelOffsetX).Sheets(0).ClipboardCopy()
-                Case GetMenuItem15().Name
+                Case MenuItem15.Name
                     Dim paste As New FarPoint.Win.Spread.UndoRedo.ClipboardPasteUndoAction
                     Spreadsheet(_panelOffsetX).UndoManager.PerformUndoAction(paste)
-                Case GetMenuItem16().Name
+                Case MenuItem16.Name
                     Dim Clear As New Reporting.CustomUndoAction
                     Spreadsheet(_panelOffsetX).UndoManager.PerformUndoAction(Clear)
                 Case GetMenuItem11().Name
                     Spreadsheet(_panelOffsetX).UndoManager.Undo()
                 Case GetMenuItem12().Name
                     Spreadsheet(_panelOffsetX).UndoManager.Redo()
-                Case GetMenuItem17().Name
+                Case MenuItem17.Name
                     ResetSheet(_panelOffsetX)
             End Select
 
@@ -301,12 +301,12 @@ Partial Public NotInheritable Class PanelFrm
         If Spreadsheet(_panelOffsetX).EditMode Then
             GetMenuItem12().Visible = False
             GetMenuItem11().Text = Reporting.StringTable.ReadString(125461)
-            GetMenuItem16().Visible = False
-            GetSeparator05().Visible = False
+            MenuItem16.Visible = False
+            Separator05.Visible = False
         Else
-            GetMenuItem16().Visible = True
+            MenuItem16.Visible = True
             GetMenuItem12().Visible = True
-            GetSeparator05().Visible = True
+            Separator05.Visible = True
             GetMenuItem11().Text = Reporting.StringTable.ReadString(122925)
 
             If Spreadsheet(_panelOffsetX).UndoManager.CanUndo Then

@@ -32,8 +32,8 @@ Partial Public NotInheritable Class PanelFrm
           _guideState.PreviousBackColor = Nothing
           _guideState.CurrentStep = 0
 
-          GetOrangeButton4().Visible = True
-          GetPanel4().Visible = False
+          OrangeButton4.Visible = True
+          Panel4.Visible = False
           GetOrangeButton1().Text = "Start Tour"
           GetOrangeButton1().Image = ImageFactory.GetScaledImage(ImageResources.GuideMe_Small, 1.0, True)
 
@@ -52,8 +52,8 @@ Partial Public NotInheritable Class PanelFrm
 
         Else
           guideMode = 1
-          GetPanel4().Visible = True
-          GetOrangeButton4().Visible = False
+          Panel4.Visible = True
+          OrangeButton4.Visible = False
           GetOrangeButton2().Enabled = True
           GetOrangeButton1().Text = "End Tour"
           GetOrangeButton1().Image = ImageFactory.GetScaledImage(ImageResources.GuideMe_Stop_Small, 1.0, True)

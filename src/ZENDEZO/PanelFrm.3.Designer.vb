@@ -2,7 +2,6 @@ Namespace ZENDEZO
 Partial Class PanelFrm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents _separator72 As System.Windows.Forms.ToolStripSeparator
     Public WithEvents P_287_DataSim As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _separator74 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents _menuToolsDataMatching As System.Windows.Forms.ToolStripMenuItem
@@ -29,9 +28,7 @@ Partial Class PanelFrm
     Friend WithEvents _btnFilter As RenlevoControls.DropDownButtonOrangeCustomPopup
     Friend WithEvents _btnGroupBy As RenlevoControls.DropDownButtonOrangeCustomPopup
     Friend WithEvents _btnReportOptions As RenlevoControls.DropDownButtonOrangeCustomPopup
-    Friend WithEvents _panelNc221 As RenlevoControls.PanelNC
     Friend WithEvents _panelFilterGroupByActive As RenlevoControls.PanelNC
-    Friend WithEvents _panelCurvedNc2 As RenlevoControls.PanelCurvedNC
     Friend WithEvents _statusBtnGroupBy As RenlevoControls.ButtonOrange
     Friend WithEvents _statusBtnFilter As RenlevoControls.ButtonOrange
     Friend WithEvents _menuData As System.Windows.Forms.ToolStripMenuItem
@@ -44,8 +41,6 @@ Partial Class PanelFrm
     Friend WithEvents _menuDataGroupByEdit As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _separator170 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents _menuDataGroupByActivate As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _panelNc222 As RenlevoControls.PanelNC
-    Friend WithEvents _panelNc223 As RenlevoControls.PanelNC
     Public WithEvents Menu_Analysis As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _separator79 As System.Windows.Forms.ToolStripSeparator
     Public WithEvents Menu_Graphics As System.Windows.Forms.ToolStripMenuItem

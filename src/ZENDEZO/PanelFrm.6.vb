@@ -33,8 +33,8 @@ Partial Public Class PanelFrm
                 Next Row
 
                 System.Windows.Forms.Application.DoEvents()
-                GetLabelTertiary().Text = StringTable.ReadString(290743) & ProcIdNum
-                GetLabelStatus().Text = StringTable.ReadString(290766) & GlobalSettings.ProcedureEntries(ProcIdNum).ProcedureName
+                LabelTertiary.Text = StringTable.ReadString(290743) & ProcIdNum
+                LabelStatus.Text = StringTable.ReadString(290766) & GlobalSettings.ProcedureEntries(ProcIdNum).ProcedureName
             End If
         End If
         ' These arrays are used from index 1, so slot 0 stays empty.
@@ -45,7 +45,7 @@ Partial Public Class PanelFrm
                 .BackColor = System.Drawing.Color.Transparent
                 .AutoScroll = True
                 .Dock = DockStyle.Fill
-                GetPanelMain().Controls.Add(LayoutPanel1(Row))
+                PanelMain.Controls.Add(LayoutPanel1(Row))
                 AddHandler .Click, AddressOf OnPanelEnter
             End With
             TabButtonPanel1(Row) = New RenlevoControls.PanelCurvedNC
@@ -89,7 +89,7 @@ Partial Public Class PanelFrm
                 AddHandler .LostFocus, AddressOf BoldActiveTabOnLeave
                 AddHandler .GotFocus, AddressOf UnderlineActiveTabOnEnter
             End With
-            GetLeftPanel().Controls.Add(TabButtonPanel1(Row))
+            LeftPanel.Controls.Add(TabButtonPanel1(Row))
             ' The silver line is drawn only under the last tab before the separator, 5 below its
             ' panel.
             If Row = _activeTabIndex Then
@@ -97,10 +97,10 @@ Partial Public Class PanelFrm
                     .Height = 1
                     .BackColor = Color.Silver
                     .Top = TabButtonPanel1(Row).Bottom + 5
-                    .Width = GetTopPanel().Width - 15
+                    .Width = TopPanel.Width - 15
                     .Left = TabButton1(Row).Left + 5
                 End With
-                GetLeftPanel().Controls.Add(_spacerPanel)
+                LeftPanel.Controls.Add(_spacerPanel)
             End If
             TabSpacerSilverInside1(Row) = New RenlevoControls.PanelNC
             With TabSpacerSilverInside1(Row)
@@ -116,7 +116,7 @@ Partial Public Class PanelFrm
                 .Padding = New Padding(0, 1, 0, 1)
                 .Height = TabButtonPanel1(Row).Height
                 .Width = ImageFactory.ScaleD(25)
-                .Top = TabButtonPanel1(Row).Top + GetPanelSide().Height + GetTopCurvedPanel().Padding.Top
+                .Top = TabButtonPanel1(Row).Top + PanelSide.Height + GetTopCurvedPanel().Padding.Top
                 .Left = ImageFactory.ScaleD(-2)
                 .Controls.Add(TabSpacerSilverInside1(Row))
                 GetBottomCurvedPanel().Controls.Add(TabSpacerSilver1(Row))
@@ -127,7 +127,7 @@ Partial Public Class PanelFrm
                 .BackColor = Color.White
                 .Height = TabButtonPanel1(Row).Height - ImageFactory.ScaleY(2)
                 .Width = ImageFactory.ScaleD(1)
-                .Top = TabButtonPanel1(Row).Top + GetPanelSide().Height + ImageFactory.ScaleY(1)
+                .Top = TabButtonPanel1(Row).Top + PanelSide.Height + ImageFactory.ScaleY(1)
                 .Left = ImageFactory.ScaleD(0)
                 GetMainSplitContainer().Panel1.Controls.Add(TabSpacerWhite1(Row))
                 .BringToFront()
@@ -135,9 +135,9 @@ Partial Public Class PanelFrm
         Next Row
         ' This uses the last tab's panel, so at least one tab must exist here.
         GetTopCurvedPanel().Height = TabButtonPanel1(NumTabs).Bottom + 2 * GetTopCurvedPanel().Padding.Bottom
-        GetDetailPanel().Height = GetTopCurvedPanel().Height - 2
-        GetDetailPanel().Top = GetTopCurvedPanel().Top + GetPanelSide().Height + 1
-        GetDetailPanel().SendToBack()
+        DetailPanel.Height = GetTopCurvedPanel().Height - 2
+        DetailPanel.Top = GetTopCurvedPanel().Top + PanelSide.Height + 1
+        DetailPanel.SendToBack()
 
         'Now work on the Non-Tabbed objects on the form.
         ReDim Textbox1(NumFields), Checkbox1(NumFields), Combobox1(NumFields), HeadingPanel1(NumFields), HeadingPanel2(NumFields), Listbox1(NumFields), CheckedListbox1(NumFields), Picturebox1(NumFields), Label1(NumFields), Button1(NumFields), Button2(NumFields), Button3(NumFields), Button4(NumFields), RadioButton1(NumFields), PanelBlue1(NumFields), SpreadsheetPanel(NumFields), Spreadsheet(NumFields), DateTime1(NumFields)
@@ -237,7 +237,7 @@ Partial Public Class PanelFrm
         Dim FontStyleSelected As FontStyle : FontStyleSelected = Nothing
         Label1(Row) = New RenlevoControls.LabelNC
         With Label1(Row)
-            .Font = GetStatusLabel().Font
+            .Font = StatusLabel.Font
             PositionControl(Enums._ButtonType.Label_6, Row, TheLabelTop, LabelCaption)
             .Left = TheLabelLeft
             .Height = 17

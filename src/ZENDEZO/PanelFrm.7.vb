@@ -128,7 +128,7 @@ Partial Public NotInheritable Class PanelFrm
                     ' select-then-click.
                     .CheckOnClick = True
                     .ScrollAlwaysVisible = False
-                    .Font = GetCheckedList01().Font
+                    .Font = CheckedList01.Font
                     If SubColPosition = 0 Then
                         .Left = ColPosition + FullCtrlIndent
                     Else
@@ -292,7 +292,7 @@ Partial Public NotInheritable Class PanelFrm
                 ' bold on the panel background and would fail on an empty slot.
                 AddLabel(rowNbr, VarNbr, Lbl, ColNbr, ColPosition, height, width)
                 'single select
-                Label1(VarNbr).Font = New Font(GetStatusLabel().Font, FontStyle.Bold)
+                Label1(VarNbr).Font = New Font(StatusLabel.Font, FontStyle.Bold)
                 Label1(VarNbr).BackColor = GetPanel1().BackColor
                 PanelObjects(VarNbr).Active = 1
                 Combobox1(VarNbr) = New RenlevoControls.ComboBoxNC
@@ -512,7 +512,7 @@ Partial Public NotInheritable Class PanelFrm
                     _panelOffsetX = VarNbr
                     .Tag = PanelObjects(VarNbr).Tag
                     .Dock = DockStyle.Fill
-                    .ContextMenuStrip = GetContextMenu01()
+                    .ContextMenuStrip = Context_Edit_Spreadsheet
                     ' The font family name comes from the string table, at 7.6 points.
                     .Font = New Font(Reporting.StringTable.ReadString(261), 7.6F)
                     Dim idx As Integer
@@ -717,7 +717,7 @@ Partial Public NotInheritable Class PanelFrm
                 'label type 
                 Label1(VarNbr) = New RenlevoControls.LabelNC
                 With Label1(VarNbr)
-                    .Font = GetStatusLabel().Font
+                    .Font = StatusLabel.Font
                     .Left = ColPosition
                     .Height = 17
 

@@ -69,7 +69,7 @@ Partial Public NotInheritable Class PanelFrm
                 .GetRedButton().Enabled = Not TF
                 .GetHelpMenuItem().Visible = TF
                 .GetMenuItemPrimary().Visible = Not TF
-                .GetMenuItem20().Enabled = TF
+                .MenuItem20.Enabled = TF
 
             Else
                 'Toggle the run icon and a stop icon
@@ -141,14 +141,14 @@ Partial Public NotInheritable Class PanelFrm
 
         MenuStrip1.ImageScalingSize = New Drawing.Size(16, 16)
 
-        AddHandler GetHomeMenuItem().Click, AddressOf OnMenuItemClick
-        AddHandler GetEditMenuItem().Click, AddressOf OnMenuItemClick
-        AddHandler GetMenuItemSecondary().Click, AddressOf OnMenuItemClick
-        AddHandler GetViewMenuItem().Click, AddressOf OnMenuItemClick
-        AddHandler GetRecentMenuItem().Click, AddressOf OnMenuItemClick
-        AddHandler GetMenuItem182().Click, AddressOf OnMenuItemClick
-        AddHandler GetMenuItemNinth().Click, AddressOf OnMenuItemClick
-        AddHandler GetOpenMenuItem().Click, AddressOf OnMenuItemClick
+        AddHandler HomeMenuItem.Click, AddressOf OnMenuItemClick
+        AddHandler EditMenuItem.Click, AddressOf OnMenuItemClick
+        AddHandler MenuItemSecondary.Click, AddressOf OnMenuItemClick
+        AddHandler ViewMenuItem.Click, AddressOf OnMenuItemClick
+        AddHandler RecentMenuItem.Click, AddressOf OnMenuItemClick
+        AddHandler MenuItem182.Click, AddressOf OnMenuItemClick
+        AddHandler MenuItemNinth.Click, AddressOf OnMenuItemClick
+        AddHandler OpenMenuItem.Click, AddressOf OnMenuItemClick
 
         ' Index 0 is left empty, and the twenty recent-file items use indexes 1 to 20, each
         ' caption and name ending in its number.
@@ -166,15 +166,15 @@ Partial Public NotInheritable Class PanelFrm
 
         AddHandler GetHelpMenuItem().Click, AddressOf OnRunProcedureClick
         AddHandler GetMenuItemPrimary().Click, AddressOf OnRunProcedureClick
-        AddHandler GetMenuItem20().Click, AddressOf OnStepClick
-        AddHandler GetMenuItem21().Click, AddressOf OnToggleFlagClick
+        AddHandler MenuItem20.Click, AddressOf OnStepClick
+        AddHandler MenuItem21.Click, AddressOf OnToggleFlagClick
         GetMenuItemPrimary().Visible = False
 
-        AddHandler GetMenuItem56().Click, AddressOf OnFilterMenuClick
-        AddHandler GetMenuItem60().Click, AddressOf OnFilterMenuClick
+        AddHandler MenuItem56.Click, AddressOf OnFilterMenuClick
+        AddHandler MenuItem60.Click, AddressOf OnFilterMenuClick
         AddHandler GetMenuItem62().Click, AddressOf OnFilterMenuClick
-        AddHandler GetMenuItem66().Click, AddressOf OnFilterMenuClick
-        AddHandler GetMenuItem70().Click, AddressOf OnFilterMenuClick
+        AddHandler MenuItem66.Click, AddressOf OnFilterMenuClick
+        AddHandler MenuItem70.Click, AddressOf OnFilterMenuClick
 
         ReDim MnuWindow(16)
         HelpMenuHandlers.AttachMenuHandlers(Me)
@@ -207,18 +207,18 @@ Partial Public NotInheritable Class PanelFrm
         Menu_Help_Videos_ThisProcVideo.Visible = Not (GlobalSettings.ProcedureEntries(ProcIdNum).Instructions = HelpMenuHandlers.HelpTarget.Home)
 
         ' The item's Tag keeps the procedure's Instructions target.
-        GetMenuItem3().Tag = GlobalSettings.ProcedureEntries(ProcIdNum).Instructions
+        MenuItem3.Tag = GlobalSettings.ProcedureEntries(ProcIdNum).Instructions
 
         'Set up Options/Demo/Test menu option
-        GetClickMenuItem().Visible = (GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test)
-        GetDocumentationCheckBox().Visible = (GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test)
+        ClickMenuItem.Visible = (GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test)
+        DocumentationCheckBox.Visible = (GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test)
 
 
     End Sub
 
     Private Sub UpdateToggleChecked(ByVal sender As Object, ByVal e As System.EventArgs)
 
-        GetMenuItem182().Checked = (GlobalSettings.ConfidenceLevelIndex <> 0)
+        MenuItem182.Checked = (GlobalSettings.ConfidenceLevelIndex <> 0)
 
     End Sub
 
@@ -226,7 +226,7 @@ Partial Public NotInheritable Class PanelFrm
     Private Sub OnMenuItemClick(ByVal sender As Object, ByVal e As System.EventArgs)
         Select Case CType(sender, ToolStripMenuItem).Name
 
-            Case GetHomeMenuItem().Name
+            Case HomeMenuItem.Name
                 ' Values are reset only when UpdateVersionMajor is 0. They are copied before the
                 ' form is repopulated from them.
                 If GlobalSettings.UpdateVersionMajor = 0 Then
@@ -234,7 +234,7 @@ Partial Public NotInheritable Class PanelFrm
                     PanelLoader.PopulatePanel(PanelObjects, NumFields, Me)
                 End If
 
-            Case GetEditMenuItem().Name
+            Case EditMenuItem.Name
                 Dim tDialog As New OpenFileDialog
                 With tDialog
                     ' The filter includes ProcIdNum, so only settings files for this procedure are
@@ -248,10 +248,10 @@ Partial Public NotInheritable Class PanelFrm
                     End If
                 End With
 
-            Case GetViewMenuItem().Name
+            Case ViewMenuItem.Name
                 Me.Close()
 
-            Case GetMenuItemNinth().Name
+            Case MenuItemNinth.Name
                 Application.DoEvents()
                 Dim OwnerForm As Form = Me
                 Dim OptionsForm As Form = AppHost.Forms.GetOptionsForm()
@@ -262,7 +262,7 @@ Partial Public NotInheritable Class PanelFrm
                 Dim tResult As System.Windows.Forms.DialogResult = AppHost.Forms.GetOptionsForm().ShowDialog()
                 AppHost.Forms.GetOptionsForm().Dispose()
 
-            Case GetRecentMenuItem().Name
+            Case RecentMenuItem.Name
                 Dim tDialog As New SaveFileDialog
                 With tDialog
                     .Filter = StringTable.ReadString(292355) & ProcIdNum & StringTable.ReadString(292410) & ProcIdNum
@@ -298,13 +298,13 @@ Partial Public NotInheritable Class PanelFrm
                     End If
                 End With
 
-            Case GetMenuItem182().Name
+            Case MenuItem182.Name
                 ' Abs(x - 1) flips 0 to 1 and 1 to 0, and any other value, such as 2, ends at 1.
                 ' The new value is written to the INI file so it persists.
                 GlobalSettings.ConfidenceLevelIndex = Abs(GlobalSettings.ConfidenceLevelIndex - 1)
                 ImageFactory.WriteINI(ImageFactory.GridArea.Default2, StringTable.ReadString(47435), StringTable.ReadString(261419), GlobalSettings.ConfidenceLevelIndex.ToString, True)
 
-            Case GetMenuItemSecondary().Name
+            Case MenuItemSecondary.Name
                 Dim tDialog As New ExampleLoadFrm(ProcIdNum)
                 If tDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                     PanelLoader.LoadPanel(tDialog.SelectedSettingsName, NumFields, ProcIdNum, PanelObjects)
@@ -320,7 +320,7 @@ Partial Public NotInheritable Class PanelFrm
                 ' The dialog is disposed whether or not a selection was made.
                 tDialog.Dispose()
 
-            Case GetOpenMenuItem().Name
+            Case OpenMenuItem.Name
                 Startup.ShutdownApplication()
 
             Case Else
