@@ -16,8 +16,8 @@ Partial Public NotInheritable Class OutputFrm
         _outputFileHandler.RecentFilesMenuItem = OutputMenuItem
         _currentPageNumber = pageNumber
         textControl1.RulerBar = Ruler
-        RecentList.Font = GetMenuItemFour2().Font
-        FavoritesList.Font = GetMenuItemFour2().Font
+        RecentList.Font = MenuItemFour2.Font
+        FavoritesList.Font = MenuItemFour2.Font
         _currentMode = kind
         ApplyKindTitleAndIcon()
         ShowInTaskbar = True

@@ -90,17 +90,17 @@ Partial Public NotInheritable Class OutputFrm
 
         GetMenuItem01().Checked = Reporting.GlobalSettings.IsRecentListChanged
         If _currentMode = Reporting.ImageFactory.OutputKind.Output Then
-            GetMenuItemEight().Text = Reporting.StringTable.ReadString(279289)
+            MenuItemEight.Text = Reporting.StringTable.ReadString(279289)
             GetMenuItem01().Visible = False
             FavoritesItem().Image = Nothing
         Else
-            GetMenuItem03().Text = Reporting.StringTable.ReadString(279342)
+            MenuItem03.Text = Reporting.StringTable.ReadString(279342)
             GetMenuItem01().Checked = Reporting.GlobalSettings.IsRecentListChanged
             If _currentMode = Reporting.ImageFactory.OutputKind.Editor Then
                 OpenRecentItem().Visible = False
-                GetSeparator04().Visible = False
-                get_CloseMenuItem().Visible = False
-                get_OutputMenuItem().Visible = False
+                Separator04.Visible = False
+                CloseMenuItem.Visible = False
+                OutputMenuItem.Visible = False
             Else
                 FavoritesItem().Image = Nothing
             End If
@@ -130,10 +130,10 @@ Partial Public NotInheritable Class OutputFrm
     End Sub
     Private Sub OnRecentFilesOpening(ByVal sender As Object, ByVal eventArgs As System.EventArgs)
 
-        _outputFileHandler.RecentFilesMenuItem = get_OutputMenuItem()
+        _outputFileHandler.RecentFilesMenuItem = OutputMenuItem
         _outputFileHandler.InitRecentFiles()
         ' With Option Strict Off, any nonzero LegendFontSize shows as checked.
-        GetMenuItem18().Checked = Reporting.GlobalSettings.LegendFontSize
+        MenuItem18.Checked = Reporting.GlobalSettings.LegendFontSize
 
     End Sub
 
@@ -148,23 +148,23 @@ Partial Public NotInheritable Class OutputFrm
         ' Items are told apart only by Name, so every handled item needs a unique Name.
         Select Case tagName
 
-            Case GetMenuItem02().Name
+            Case MenuItem02.Name
                 Me.Clear(False)
 
-            Case get_CloseMenuItem().Name
+            Case CloseMenuItem.Name
                 Dim myBool As Boolean = Me.FileOpen("", False)
                 UpdateSaveButtons()
                 Reporting.GlobalSettings.CurrentSheetSettings.LastOpenedDocumentName = _outputFileHandler.DocumentFileName
                 Reporting.ImportSpecParser.ReportStatus(5014)
 
-            Case GetMenuItem05().Name
+            Case MenuItem05.Name
                 Dim action As Integer = Reporting.AutoReportModule.OpenOutputFrame(False)
                 Reporting.OutlineUpdater.RefreshFrames()
 
-            Case GetMenuItem04().Name
+            Case MenuItem04.Name
                 Dim action As Integer = Reporting.AutoReportModule.OpenOutputFrame(True)
 
-            Case GetMenuItemEight().Name
+            Case MenuItemEight.Name
                 SnapshotDocument(_currentMode)
                 Menu_Window_OutputGallery.PerformClick()
                 Reporting.ImportSpecParser.ReportStatus(5013)
@@ -191,10 +191,10 @@ Partial Public NotInheritable Class OutputFrm
             Case PrintItem().Name
                 Me.PrintPreview()
 
-            Case GetMenuItem17().Name
+            Case MenuItem17.Name
                 Dim ts As DialogResult = Me.textControl1.SectionFormatDialog(0)
 
-            Case GetMenuItem18().Name
+            Case MenuItem18.Name
                 ' Toggles between 0 and 1: Abs(0 - 1) = 1 and Abs(1 - 1) = 0. A stored 2 would
                 ' become 1.
                 Reporting.GlobalSettings.LegendFontSize = ((Math.Abs(Reporting.GlobalSettings.LegendFontSize - 1)))
@@ -212,10 +212,10 @@ Partial Public NotInheritable Class OutputFrm
                 My.Forms.OptionsFrm.Dispose()
                 Reporting.GlobalSettings.IsUpdateChecked = False
 
-            Case GetMenuItem03().Name
+            Case MenuItem03.Name
                 Me.Close()
 
-            Case GetMenuItem19().Name
+            Case menuItem19.Name
                 Reporting.Startup.ShutdownApplication()
         End Select
 
@@ -305,7 +305,7 @@ Partial Public NotInheritable Class OutputFrm
             Me.textControl1.ResetContents()
             Me.textControl1.AllowUndo = True
 
-            If get_PageTree().Nodes.Count > 0 Then
+            If PageTree.Nodes.Count > 0 Then
                 Call TreeView_Init()
             End If
             _outputFileHandler.DocumentDirty = False
@@ -439,9 +439,9 @@ Partial Public NotInheritable Class OutputFrm
         PasteItem().Checked = CInt(textControl1.ViewMode) = 256
 
         ' Each option shows as checked while its toolbar button is disabled.
-        get_PrintAllMenuItem().Checked = Not CType(get_InfoButton(), System.Windows.Forms.Control).Enabled
-        get_SettingsMenuItem().Checked = Not CType(get_BrowseButton(), System.Windows.Forms.Control).Enabled
-        GetMenuItemTwo2().Checked = Not CType(get_NewButton(), System.Windows.Forms.Control).Enabled
+        PrintAllMenuItem.Checked = Not CType(InfoButton, System.Windows.Forms.Control).Enabled
+        SettingsMenuItem.Checked = Not CType(BrowseButton, System.Windows.Forms.Control).Enabled
+        GetMenuItemTwo2().Checked = Not CType(NewButton, System.Windows.Forms.Control).Enabled
 
     End Sub
 

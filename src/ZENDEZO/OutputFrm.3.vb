@@ -63,9 +63,9 @@ Partial Public NotInheritable Class OutputFrm
                 Application.DoEvents()
                 textControl1.ScrollLocation = New Point(-700, textControl1.InputPosition.Location.Y - 1200)
                 Application.DoEvents()
-            Case GetMenuItemSix2().Name
+            Case MenuItemSix2.Name
                 PageTree.ExpandAll()
-            Case GetMenuItemSeven().Name
+            Case MenuItemSeven.Name
                 PageTree.CollapseAll()
         End Select
     End Sub
@@ -73,13 +73,13 @@ Partial Public NotInheritable Class OutputFrm
 
         'Update the zoom checkmarks
 
-        Zoom25MenuItem().Checked = (textControl1.ZoomFactor = 25)
-        Zoom50MenuItem().Checked = (textControl1.ZoomFactor = 50)
-        Zoom75MenuItem().Checked = (textControl1.ZoomFactor = 75)
-        Zoom100MenuItem().Checked = (textControl1.ZoomFactor = 100)
-        Zoom125MenuItem().Checked = (textControl1.ZoomFactor = 125)
-        Zoom150MenuItem().Checked = (textControl1.ZoomFactor = 150)
-        Zoom200MenuItem().Checked = (textControl1.ZoomFactor = 200)
+        Menu_View_Zoom_25().Checked = (textControl1.ZoomFactor = 25)
+        Menu_View_Zoom_50().Checked = (textControl1.ZoomFactor = 50)
+        Menu_View_Zoom_75().Checked = (textControl1.ZoomFactor = 75)
+        Menu_View_Zoom_100().Checked = (textControl1.ZoomFactor = 100)
+        Menu_View_Zoom_125().Checked = (textControl1.ZoomFactor = 125)
+        Menu_View_Zoom_150().Checked = (textControl1.ZoomFactor = 150)
+        Menu_View_Zoom_200().Checked = (textControl1.ZoomFactor = 200)
     End Sub
     Private Sub ApplyZoomSelection(sender As Object, e As EventArgs)
         'Updates zoom factor based on the menu that was clicked.
@@ -104,30 +104,30 @@ Partial Public NotInheritable Class OutputFrm
         ZoomOutItem().Text = StringTable.ReadString(279620) & textControl1.RedoActionName
         ' The image command and its separator are shown only while an image is selected.
         If textControl1.Images.GetItem() IsNot Nothing Then
-            GetMenuItem06().Visible = True
-            GetSeparator07().Visible = True
+            MenuItem06.Visible = True
+            Separator07.Visible = True
         Else
-            GetMenuItem06().Visible = False
-            GetSeparator07().Visible = False
+            MenuItem06.Visible = False
+            Separator07.Visible = False
         End If
     End Sub
     Private Sub UpdateEditMenuOnPopup(sender As Object, e As CancelEventArgs)
         'Sets the enabled status of the various Edit menu commands when the edit menu is opened.
-        GetMenuItem07().Enabled = textControl1.CanUndo
-        GetMenuItem08().Enabled = textControl1.CanRedo
-        CutContextItem().Enabled = textControl1.CanCopy
-        CopyContextItem().Enabled = textControl1.CanCopy
-        PasteContextItem().Enabled = textControl1.CanPaste
+        MenuItem07.Enabled = textControl1.CanUndo
+        MenuItem08.Enabled = textControl1.CanRedo
+        ContextMenu_Edit_Cut().Enabled = textControl1.CanCopy
+        ContextMenu_Edit_Copy().Enabled = textControl1.CanCopy
+        ContextMenu_Edit_Paste().Enabled = textControl1.CanPaste
 
         'Set the names for the undo and redo actions
-        GetMenuItem07().Text = StringTable.ReadString(279607) & textControl1.UndoActionName
-        GetMenuItem08().Text = StringTable.ReadString(279620) & textControl1.RedoActionName
+        MenuItem07.Text = StringTable.ReadString(279607) & textControl1.UndoActionName
+        MenuItem08.Text = StringTable.ReadString(279620) & textControl1.RedoActionName
         If textControl1.Images.GetItem() IsNot Nothing Then
-            GetMenuItemThree().Visible = True
-            GetSeparator08().Visible = True
+            MenuItemThree.Visible = True
+            Separator08.Visible = True
         Else
-            GetMenuItemThree().Visible = False
-            GetSeparator08().Visible = False
+            MenuItemThree.Visible = False
+            Separator08.Visible = False
         End If
     End Sub
     Private Sub HandleEditMenuClick(sender As Object, e As EventArgs)
@@ -137,29 +137,29 @@ Partial Public NotInheritable Class OutputFrm
         Select Case nextItem
             ' Each case matches both a main-menu item and a context-menu item, so both run the
             ' same command.
-            Case ZoomInItem().Name, GetMenuItem07().Name
+            Case ZoomInItem().Name, MenuItem07.Name
                 Undo()
-            Case ZoomOutItem().Name, GetMenuItem08().Name
+            Case ZoomOutItem().Name, MenuItem08.Name
                 Redo()
-            Case GetMenuItem06().Name, GetMenuItemThree().Name
+            Case MenuItem06.Name, MenuItemThree.Name
                 ExportPageImage()
-            Case FitWidthItem().Name, CutContextItem().Name
+            Case FitWidthItem().Name, ContextMenu_Edit_Cut().Name
                 Cut()
-            Case FitPageItem().Name, CopyContextItem().Name
+            Case FitPageItem().Name, ContextMenu_Edit_Copy().Name
                 Copy()
-            Case ActualSizeItem().Name, PasteContextItem().Name
+            Case ActualSizeItem().Name, ContextMenu_Edit_Paste().Name
                 Paste()
-            Case GetMenuItem04().Name, GetMenuItem09().Name
+            Case MenuItem04.Name, MenuItem09.Name
                 Font()
-            Case HelpItem().Name, GetMenuItem10().Name
+            Case HelpItem().Name, menuItem10.Name
                 textControl1.Clear()
-            Case AboutItem().Name, GetMenuItem11().Name
+            Case AboutItem().Name, MenuItem11.Name
                 textControl1.SelectAll()
-            Case PrintPreviewMenuItem.Name, GetMenuItem12().Name
+            Case PrintPreviewMenuItem.Name, MenuItem12.Name
                 WritePageBreak()
-            Case ExitItem().Name, GetMenuItem13().Name
+            Case ExitItem().Name, menuItem13.Name
                 Find()
-            Case UndoItem().Name, GetMenuItem14().Name
+            Case UndoItem().Name, MenuItem14.Name
                 textControl1.Replace()
         End Select
     End Sub

@@ -16,50 +16,50 @@ Partial Public NotInheritable Class OutputFrm
 
             GetFirstButton().Image = ImageFactory.ResizeImageForDPI(GetFirstButton().Image, 1, True)
             GetBtnNew().Image = ImageFactory.ResizeImageForDPI(GetBtnNew().Image, 1, True)
-            GetBtnOpen().Image = ImageFactory.ResizeImageForDPI(GetBtnOpen().Image, 1, True)
-            get_SaveButton().Image = ImageFactory.ResizeImageForDPI(get_SaveButton().Image, 1, True)
-            get_ClearButton().Image = ImageFactory.ResizeImageForDPI(get_ClearButton().Image, 1, True)
-            get_RefreshButton().Image = ImageFactory.ResizeImageForDPI(get_RefreshButton().Image, 1, True)
-            get_CopyButton().Image = ImageFactory.ResizeImageForDPI(get_CopyButton().Image, 1, True)
-            get_ExportButton().Image = ImageFactory.ResizeImageForDPI(get_ExportButton().Image, 1, True)
-            get_PrintButton().Image = ImageFactory.ResizeImageForDPI(get_PrintButton().Image, 1, True)
-            get_CloseButton().Image = ImageFactory.ResizeImageForDPI(get_CloseButton().Image, 1, True)
-            GetSecondButton().Image = ImageFactory.ResizeImageForDPI(GetSecondButton().Image, 1, True)
-            get_HelpButton().Image = ImageFactory.ResizeImageForDPI(get_HelpButton().Image, 1, True)
-            get_OkButton().Image = ImageFactory.ResizeImageForDPI(get_OkButton().Image, 1, True)
-            get_ZoomButton().Image = ImageFactory.ResizeImageForDPI(get_ZoomButton().Image, 1, True)
-            get_BrowseButton().Image = ImageFactory.ResizeImageForDPI(get_BrowseButton().Image, 1, True)
-            get_InfoButton().Image = ImageFactory.ResizeImageForDPI(get_InfoButton().Image, 1, True)
-            get_NewButton().Image = ImageFactory.ResizeImageForDPI(get_NewButton().Image, 1, True)
-            get_NewButtonOrange().Image = ImageFactory.ResizeImageForDPI(get_NewButtonOrange().Image, 1, True)
-            get_BackButton().Image = ImageFactory.ResizeImageForDPI(get_BackButton().Image, 1, True)
+            BtnOpen.Image = ImageFactory.ResizeImageForDPI(BtnOpen.Image, 1, True)
+            SaveButton.Image = ImageFactory.ResizeImageForDPI(SaveButton.Image, 1, True)
+            ClearButton.Image = ImageFactory.ResizeImageForDPI(ClearButton.Image, 1, True)
+            RefreshButton.Image = ImageFactory.ResizeImageForDPI(RefreshButton.Image, 1, True)
+            CopyButton.Image = ImageFactory.ResizeImageForDPI(CopyButton.Image, 1, True)
+            ExportButton.Image = ImageFactory.ResizeImageForDPI(ExportButton.Image, 1, True)
+            PrintButton.Image = ImageFactory.ResizeImageForDPI(PrintButton.Image, 1, True)
+            CloseButton.Image = ImageFactory.ResizeImageForDPI(CloseButton.Image, 1, True)
+            SecondButton.Image = ImageFactory.ResizeImageForDPI(SecondButton.Image, 1, True)
+            HelpButton.Image = ImageFactory.ResizeImageForDPI(HelpButton.Image, 1, True)
+            OkButton.Image = ImageFactory.ResizeImageForDPI(OkButton.Image, 1, True)
+            ZoomButton.Image = ImageFactory.ResizeImageForDPI(ZoomButton.Image, 1, True)
+            BrowseButton.Image = ImageFactory.ResizeImageForDPI(BrowseButton.Image, 1, True)
+            InfoButton.Image = ImageFactory.ResizeImageForDPI(InfoButton.Image, 1, True)
+            NewButton.Image = ImageFactory.ResizeImageForDPI(NewButton.Image, 1, True)
+            NewButtonOrange.Image = ImageFactory.ResizeImageForDPI(NewButtonOrange.Image, 1, True)
+            BackButton.Image = ImageFactory.ResizeImageForDPI(BackButton.Image, 1, True)
             GetButton01().Image = ImageFactory.ResizeImageForDPI(GetButton01().Image, 1, True)
             GetButtonOne().Image = ImageFactory.ResizeImageForDPI(GetButtonOne().Image, 1, True)
             GetButtonTwo().Image = ImageFactory.ResizeImageForDPI(GetButtonTwo().Image, 1, True)
-            get_SettingsButton().BackgroundImage = ImageFactory.ResizeImageForDPI(get_SettingsButton().BackgroundImage, 1, True)
-            get_NavButton().BackgroundImage = ImageFactory.ResizeImageForDPI(get_NavButton().BackgroundImage, 1, True)
-            get_LogoPictureBox().BackgroundImage = ImageFactory.ResizeImageForDPI(get_LogoPictureBox().BackgroundImage, 1, True)
+            SettingsButton.BackgroundImage = ImageFactory.ResizeImageForDPI(SettingsButton.BackgroundImage, 1, True)
+            NavButton.BackgroundImage = ImageFactory.ResizeImageForDPI(NavButton.BackgroundImage, 1, True)
+            LogoPictureBox.BackgroundImage = ImageFactory.ResizeImageForDPI(LogoPictureBox.BackgroundImage, 1, True)
 
             ' Runs after the buttons are rescaled, so the panel height follows the scaled Save
             ' button plus 3 pixels.
-            get_MainPanel().Height = get_SaveButton().Height + 3
+            MainPanel.Height = SaveButton.Height + 3
 
-            GetFourthButton().Image = ImageFactory.ResizeImageForDPI(GetFourthButton().Image, 1, True)
-            GetThirdButton().Image = ImageFactory.ResizeImageForDPI(GetThirdButton().Image, 1, True)
+            FourthButton.Image = ImageFactory.ResizeImageForDPI(FourthButton.Image, 1, True)
+            ThirdButton.Image = ImageFactory.ResizeImageForDPI(ThirdButton.Image, 1, True)
         End If
 
         ' The purchase button shows only while the project is unlicensed.
-        GetFourthButton().Visible = Not GlobalSettings.CurrentProjectInfo.IsLicensed
+        FourthButton.Visible = Not GlobalSettings.CurrentProjectInfo.IsLicensed
 
         ' actions depending on whether there is gallery open
         If _currentMode = ImageFactory.OutputKind.Gallery Then
-            get_AutoFitCheckBox().Visible = False
+            AutoFitCheckBox.Visible = False
 
-            get_NewButtonOrange().Text = Replace(get_NewButtonOrange().Text, StringTable.ReadString(278520), StringTable.ReadString(279751))
-            get_NewButtonOrange().Height = get_PrintButton().Height
+            NewButtonOrange.Text = Replace(NewButtonOrange.Text, StringTable.ReadString(278520), StringTable.ReadString(279751))
+            NewButtonOrange.Height = PrintButton.Height
             ' The widening is given in twips and converted to pixels.
-            get_NewButtonOrange().Width += ImageFactory.TwipsToPixelsX(30)
-            get_BackButton().Visible = True
+            NewButtonOrange.Width += ImageFactory.TwipsToPixelsX(30)
+            BackButton.Visible = True
 
             GetButton01().Visible = True
         Else ' Output tab
@@ -67,67 +67,67 @@ Partial Public NotInheritable Class OutputFrm
             ' The distance from the Back button's right edge to Button01's right edge. For
             ' example, Button01 at Left 500 with Width 80 ends at 580; if Back ends at 560, every
             ' control below moves 20 pixels right.
-            HideDeficitY1 = GetButton01().Width + GetButton01().Left - get_BackButton().Right
+            HideDeficitY1 = GetButton01().Width + GetButton01().Left - BackButton.Right
 
-            get_HelpButton().Left += HideDeficitY1
-            get_CloseButton().Left += HideDeficitY1
+            HelpButton.Left += HideDeficitY1
+            CloseButton.Left += HideDeficitY1
             FavoritesButton.Left += HideDeficitY1
             RecentButton.Left += HideDeficitY1
             CurrentButton.Left += HideDeficitY1
-            get_BackButton().Left += HideDeficitY1
+            BackButton.Left += HideDeficitY1
 
-            GetSecondPanel().Left += HideDeficitY1
-            GetPanelNc6().Left += HideDeficitY1
+            SecondPanel.Left += HideDeficitY1
+            PanelNC6.Left += HideDeficitY1
 
             If _currentMode = ImageFactory.OutputKind.Output Then
                 Dim BtnsStandardWidth As Integer
                 ' Save is widened by 14 twips in pixels, and every control to its right shifts by
                 ' the same amount so they keep their spacing.
                 BtnsStandardWidth = ImageFactory.TwipsToPixelsX(14)
-                get_SaveButton().Text = StringTable.ReadString(279774)
-                get_SaveButton().Width += BtnsStandardWidth
-                get_ClearButton().Left += BtnsStandardWidth
-                GetPanelNc3().Left += BtnsStandardWidth
-                get_RefreshButton().Left += BtnsStandardWidth
-                get_PrintButton().Left += BtnsStandardWidth
-                get_LeftPanel().Left += BtnsStandardWidth
-                get_NewButtonOrange().Left += BtnsStandardWidth
-                get_AutoFitCheckBox().Left += BtnsStandardWidth
+                SaveButton.Text = StringTable.ReadString(279774)
+                SaveButton.Width += BtnsStandardWidth
+                ClearButton.Left += BtnsStandardWidth
+                PanelNC3.Left += BtnsStandardWidth
+                RefreshButton.Left += BtnsStandardWidth
+                PrintButton.Left += BtnsStandardWidth
+                LeftPanel.Left += BtnsStandardWidth
+                NewButtonOrange.Left += BtnsStandardWidth
+                AutoFitCheckBox.Left += BtnsStandardWidth
 
-                get_BackButton().Visible = False
+                BackButton.Visible = False
                 ' Button01 takes the place of the hidden Back button, so the toolbar keeps no gap
                 ' there.
-                GetButton01().Location = get_BackButton().Location
+                GetButton01().Location = BackButton.Location
 
                 ' Taken before New and Open are hidden. Widening Save changed only its Width, so
                 ' this gap still runs from New's left edge to Save's left edge, and subtracting it
                 ' moves Save onto New's old spot.
-                Dim HideDefX As Integer = get_SaveButton().Left - GetBtnNew().Left
+                Dim HideDefX As Integer = SaveButton.Left - GetBtnNew().Left
 
                 GetBtnNew().Visible = False
-                GetBtnOpen().Visible = False
+                BtnOpen.Visible = False
 
-                get_SaveButton().Left -= HideDefX
-                get_ClearButton().Left -= HideDefX
-                GetPanelNc3().Left -= HideDefX
-                get_RefreshButton().Left -= HideDefX
-                get_PrintButton().Left -= HideDefX
-                get_LeftPanel().Left -= HideDefX
-                get_NewButtonOrange().Left -= HideDefX
-                get_AutoFitCheckBox().Left -= HideDefX
+                SaveButton.Left -= HideDefX
+                ClearButton.Left -= HideDefX
+                PanelNC3.Left -= HideDefX
+                RefreshButton.Left -= HideDefX
+                PrintButton.Left -= HideDefX
+                LeftPanel.Left -= HideDefX
+                NewButtonOrange.Left -= HideDefX
+                AutoFitCheckBox.Left -= HideDefX
             Else
                 GetButton01().Visible = False
             End If
 
             ' The checkbox mirrors the shared value that SyncCheckBoxes toggles.
-            get_AutoFitCheckBox().Checked = GlobalSettings.IsRecentListChanged
+            AutoFitCheckBox.Checked = GlobalSettings.IsRecentListChanged
         End If
 
-        Dim panel As Panel = get_MainPanel()
+        Dim panel As Panel = MainPanel
         ImageFactory.AddMouseEnterLeaveToCtls(panel)
         ' The panel is written back after the handlers are added. The cast throws
         ' InvalidCastException if the panel is not a PanelNC.
-        set_MainPanel(CType(panel, RenlevoControls.PanelNC))
+        MainPanel = CType(panel, RenlevoControls.PanelNC)
     End Sub
 
     Private Sub DispatchToolbarClick(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
@@ -138,12 +138,12 @@ Partial Public NotInheritable Class OutputFrm
 
         Select Case sname
             Case GetBtnNew().Name
-                GetMenuItem02().PerformClick()
+                MenuItem02.PerformClick()
 
-            Case GetBtnOpen().Name
-                get_CloseMenuItem().PerformClick()
+            Case BtnOpen.Name
+                CloseMenuItem.PerformClick()
 
-            Case get_SaveButton().Name
+            Case SaveButton.Name
                 ' Save runs a different menu command in the Output view than in the other views.
                 If _currentMode <> ImageFactory.OutputKind.Output Then
                     OpenRecentItem().PerformClick()
@@ -151,60 +151,60 @@ Partial Public NotInheritable Class OutputFrm
                     FavoritesItem().PerformClick()
                 End If
 
-            Case get_ClearButton().Name
+            Case ClearButton.Name
                 ExportItem().PerformClick()
 
-            Case get_RefreshButton().Name
+            Case RefreshButton.Name
                 ' The text control gets focus before the fit-page command runs.
                 textControl1.Focus()
                 FitPageItem().PerformClick()
 
-            Case get_CopyButton().Name
-                get_SaveMenuItem().PerformClick()
+            Case CopyButton.Name
+                SaveMenuItem.PerformClick()
 
-            Case get_ExportButton().Name
-                get_PrintMenuItem().PerformClick()
+            Case ExportButton.Name
+                PrintMenuItem.PerformClick()
 
-            Case get_PrintButton().Name
+            Case PrintButton.Name
                 ExitItem().PerformClick()
 
-            Case get_CloseButton().Name
+            Case CloseButton.Name
                 Menu_Window_PASSHome.PerformClick()
 
-            Case GetSecondButton().Name
+            Case SecondButton.Name
                 Menu_Help_OutputHelp.PerformClick()
 
-            Case GetFourthButton().Name
+            Case FourthButton.Name
                 Menu_Help_PurchaseInfo.PerformClick()
 
-            Case GetThirdButton().Name
+            Case ThirdButton.Name
                 GetMenuItemThree2().PerformClick()
 
-            Case get_HelpButton().Name
+            Case HelpButton.Name
                 Menu_Window_Spreadsheet.PerformClick()
 
-            Case get_OkButton().Name, get_ZoomButton().Name
-                get_ExportMenuItem().PerformClick()
+            Case OkButton.Name, ZoomButton.Name
+                ExportMenuItem.PerformClick()
 
-            Case get_ApplyButton().Name
-                GetMenuItemSix2().PerformClick()
+            Case ApplyButton.Name
+                MenuItemSix2.PerformClick()
 
-            Case get_CancelButton().Name
-                GetMenuItemSeven().PerformClick()
+            Case CancelButton.Name
+                MenuItemSeven.PerformClick()
 
-            Case get_BrowseButton().Name
-                get_SettingsMenuItem().PerformClick()
+            Case BrowseButton.Name
+                SettingsMenuItem.PerformClick()
 
-            Case get_InfoButton().Name
-                get_PrintAllMenuItem().PerformClick()
+            Case InfoButton.Name
+                PrintAllMenuItem.PerformClick()
 
-            Case get_NewButton().Name
+            Case NewButton.Name
                 GetMenuItemTwo2().PerformClick()
 
-            Case get_NewButtonOrange().Name
-                GetMenuItemEight().PerformClick()
+            Case NewButtonOrange.Name
+                MenuItemEight.PerformClick()
 
-            Case get_BackButton().Name
+            Case BackButton.Name
                 Menu_Window_Output.PerformClick()
 
             Case GetButton01().Name
@@ -222,7 +222,7 @@ Partial Public NotInheritable Class OutputFrm
     Private Sub OnCollapseToggleClick(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
         ' Routes through the same menu item whose Checked state SetPanelExpanded keeps, so the
         ' toolbar and the menu share one path.
-        get_UndoMenuItem().PerformClick()
+        UndoMenuItem.PerformClick()
     End Sub
 
     Private Sub OnAuxiliaryToggleClick(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
@@ -240,9 +240,9 @@ Partial Public NotInheritable Class OutputFrm
             GlobalSettings.IsRecentListChanged = Not GlobalSettings.IsRecentListChanged
             ' Both the active and the last output form are updated, so their checkboxes and menu
             ' items show the same value.
-            GlobalSettings.ActiveOutputForm.get_AutoFitCheckBox().Checked = GlobalSettings.IsRecentListChanged
+            GlobalSettings.ActiveOutputForm.AutoFitCheckBox.Checked = GlobalSettings.IsRecentListChanged
             GlobalSettings.ActiveOutputForm.GetMenuItem01().Checked = GlobalSettings.IsRecentListChanged
-            GlobalSettings.LastOutputForm.get_AutoFitCheckBox().Checked = GlobalSettings.IsRecentListChanged
+            GlobalSettings.LastOutputForm.AutoFitCheckBox.Checked = GlobalSettings.IsRecentListChanged
             GlobalSettings.LastOutputForm.GetMenuItem01().Checked = GlobalSettings.IsRecentListChanged
             GlobalSettings.IsUpdateAvailable = False
         End If
@@ -262,22 +262,22 @@ Partial Public NotInheritable Class OutputFrm
     ''' </summary>
     Private Sub SetPanelExpanded(ByVal isOpen As Boolean)
         _isSelectionActive = isOpen
-        get_MainPanel().Visible = isOpen
-        get_UndoMenuItem().Checked = isOpen
+        MainPanel.Visible = isOpen
+        UndoMenuItem.Checked = isOpen
         Dim panel As Panel
         If isOpen Then
-            panel = get_MainPanel()
+            panel = MainPanel
             ImageFactory.AddMouseEnterLeaveToCtls(panel)
-            set_MainPanel(CType(panel, RenlevoControls.PanelNC))
+            MainPanel = CType(panel, RenlevoControls.PanelNC)
             GetFirstButton().Image = ImageFactory.ResizeImageForDPI(ImageResources.Panel_Collapse_Dark, 1, True)
         Else
             GetFirstButton().Image = ImageFactory.ResizeImageForDPI(ImageResources.Panel_Expand_Dark, 1, True)
         End If
-        Dim toolTip As ToolTip = get_HelpToolTip()
+        Dim toolTip As ToolTip = HelpToolTip
         Dim button As Control = GetFirstButton()
         ToolTipHelper.SetToolTip(toolTip, button, If(isOpen, StringTable.ReadString(279826), StringTable.ReadString(279791)))
-        SetFirstButton(CType(button, RenlevoControls.ButtonOrange))
-        set_HelpToolTip(toolTip)
+        FirstButton = CType(button, RenlevoControls.ButtonOrange)
+        HelpToolTip = toolTip
     End Sub
 
     Private Sub ToggleSidebar()

@@ -13,22 +13,22 @@ Partial Public NotInheritable Class OutputFrm
 
         _isZoomChanging = Flag
 
-        get_MainSplitter().Panel1Collapsed = Not Flag
+        MainSplitter.Panel1Collapsed = Not Flag
         ' The splitter distance is applied after Panel1Collapsed changes, on every call.
-        get_MainSplitter().SplitterDistance = Reporting.ImageFactory.ScaleDpi(300)
-        get_ZoomButton().Visible = Not Flag
-        get_LogoPictureBox().Visible = Not Flag
+        MainSplitter.SplitterDistance = Reporting.ImageFactory.ScaleDpi(300)
+        ZoomButton.Visible = Not Flag
+        LogoPictureBox.Visible = Not Flag
 
-        get_ExportMenuItem().Checked = Flag
-        GetMenuItemSix2().Visible = Flag
-        GetMenuItemSeven().Visible = Flag
-        GetSeparatorSix().Visible = Flag
+        ExportMenuItem.Checked = Flag
+        MenuItemSix2.Visible = Flag
+        MenuItemSeven.Visible = Flag
+        SeparatorSix.Visible = Flag
 
         If Flag = True Then
-            get_ThumbnailPanel().Width = Reporting.ImageFactory.ScaleDpi(10)
+            ThumbnailPanel.Width = Reporting.ImageFactory.ScaleDpi(10)
             TreeView_Init()
         Else
-            get_ThumbnailPanel().Width = Reporting.ImageFactory.ScaleDpi(31)
+            ThumbnailPanel.Width = Reporting.ImageFactory.ScaleDpi(31)
         End If
 
         ' Showing or hiding the tree pane changes the text control's width, so the fit modes must
@@ -48,9 +48,9 @@ Partial Public NotInheritable Class OutputFrm
     End Sub
     Private Sub SetFindPanelVisible(ByVal Flag As Boolean)
 
-        get_TopPanel().Visible = Flag
-        get_BottomPanel().Visible = Flag
-        get_ToolPanel().Visible = Flag
+        TopPanel.Visible = Flag
+        BottomPanel.Visible = Flag
+        ToolPanel.Visible = Flag
 
         _isPageFitChanging = Flag
 
@@ -69,7 +69,7 @@ Partial Public NotInheritable Class OutputFrm
     End Sub
     Private Sub SetInfoPanelVisible(ByVal Flag As Boolean)
 
-        get_Ruler().Visible = Flag
+        Ruler.Visible = Flag
 
         _isScrolling = Flag
 
@@ -79,13 +79,13 @@ Partial Public NotInheritable Class OutputFrm
 #End Region
 
     Private Sub OnZoomPlusMouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
-        get_SettingsButton().BackgroundImage = Reporting.ImageFactory.ScaleImage(Reporting.ImageResources.Zoom_Plus_Gold, 1.0, True)
+        SettingsButton.BackgroundImage = Reporting.ImageFactory.ScaleImage(Reporting.ImageResources.Zoom_Plus_Gold, 1.0, True)
     End Sub
     Private Sub OnZoomPlusMouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
-        get_SettingsButton().BackgroundImage = Reporting.ImageFactory.ScaleImage(Reporting.ImageResources.Zoom_Plus_White, 1.0, True)
+        SettingsButton.BackgroundImage = Reporting.ImageFactory.ScaleImage(Reporting.ImageResources.Zoom_Plus_White, 1.0, True)
     End Sub
     Private Sub OnZoomPlusMouseUp(ByVal sender As Object, ByVal e As System.EventArgs)
-        get_SettingsButton().BackgroundImage = Reporting.ImageFactory.ScaleImage(Reporting.ImageResources.Zoom_Plus_Gold, 1.0, True)
+        SettingsButton.BackgroundImage = Reporting.ImageFactory.ScaleImage(Reporting.ImageResources.Zoom_Plus_Gold, 1.0, True)
         StopWatch.Stop()
         TimeFlag = False
     End Sub
@@ -93,26 +93,26 @@ Partial Public NotInheritable Class OutputFrm
     Private Sub OnZoomPlusMouseDown(ByVal sender As Object, ByVal e As System.EventArgs)
 
         TimeFlag = True
-        get_SettingsButton().BackgroundImage = Reporting.ImageFactory.ScaleImage(Reporting.ImageResources.Zoom_Plus_Red, 1.0, True)
+        SettingsButton.BackgroundImage = Reporting.ImageFactory.ScaleImage(Reporting.ImageResources.Zoom_Plus_Red, 1.0, True)
 
-        If get_ZoomTrackBar().Value <= 900 Then
-            get_ZoomTrackBar().Value = get_ZoomTrackBar().Value + 100
-        ElseIf get_ZoomTrackBar().Value <= 1000 Then
+        If ZoomTrackBar.Value <= 900 Then
+            ZoomTrackBar.Value = ZoomTrackBar.Value + 100
+        ElseIf ZoomTrackBar.Value <= 1000 Then
             ' From above 900 this lands just past 1000, at 1000 + (10 - (1000 - v) / 10) * 3. For
             ' example, 950 gives 1015, which is 105 percent, and 1000 gives 1030, which is 110
             ' percent.
-            get_ZoomTrackBar().Value = get_ZoomTrackBar().Value + 1000 - get_ZoomTrackBar().Value + ((10 - (1000 - get_ZoomTrackBar().Value) / 10) * 3)
-        ElseIf get_ZoomTrackBar().Value <= 1870 Then
-            get_ZoomTrackBar().Value = get_ZoomTrackBar().Value + 30
+            ZoomTrackBar.Value = ZoomTrackBar.Value + 1000 - ZoomTrackBar.Value + ((10 - (1000 - ZoomTrackBar.Value) / 10) * 3)
+        ElseIf ZoomTrackBar.Value <= 1870 Then
+            ZoomTrackBar.Value = ZoomTrackBar.Value + 30
         Else
-            get_ZoomTrackBar().Value = 1900
+            ZoomTrackBar.Value = 1900
         End If
 
         Dim ZoomFac As Integer
-        If get_ZoomTrackBar().Value <= 1000 Then
-            ZoomFac = get_ZoomTrackBar().Value / 10
+        If ZoomTrackBar.Value <= 1000 Then
+            ZoomFac = ZoomTrackBar.Value / 10
         Else
-            ZoomFac = 100 + (get_ZoomTrackBar().Value - 1000) / 3
+            ZoomFac = 100 + (ZoomTrackBar.Value - 1000) / 3
         End If
         ' Snaps down to a multiple of 10 percent, so 1015 becomes 105 and then 100.
         ZoomFac = 10 * (Math.Floor(ZoomFac / 10))
@@ -139,13 +139,13 @@ Partial Public NotInheritable Class OutputFrm
 
     End Sub
     Private Sub OnZoomMinusMouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
-        get_NavButton().BackgroundImage = Reporting.ImageFactory.ScaleImage(Reporting.ImageResources.Zoom_Minus_Gold, 1.0, True)
+        NavButton.BackgroundImage = Reporting.ImageFactory.ScaleImage(Reporting.ImageResources.Zoom_Minus_Gold, 1.0, True)
     End Sub
     Private Sub OnZoomMinusMouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
-        get_NavButton().BackgroundImage = Reporting.ImageFactory.ScaleImage(Reporting.ImageResources.Zoom_Minus_White, 1.0, True)
+        NavButton.BackgroundImage = Reporting.ImageFactory.ScaleImage(Reporting.ImageResources.Zoom_Minus_White, 1.0, True)
     End Sub
     Private Sub OnZoomMinusMouseUp(ByVal sender As Object, ByVal e As System.EventArgs)
-        get_NavButton().BackgroundImage = Reporting.ImageFactory.ScaleImage(Reporting.ImageResources.Zoom_Minus_Gold, 1.0, True)
+        NavButton.BackgroundImage = Reporting.ImageFactory.ScaleImage(Reporting.ImageResources.Zoom_Minus_Gold, 1.0, True)
         StopWatch.Stop()
         TimeFlag = False
     End Sub
@@ -154,26 +154,26 @@ Partial Public NotInheritable Class OutputFrm
     Private Sub OnZoomMinusMouseDown(ByVal sender As Object, ByVal e As System.EventArgs)
 
         TimeFlag = True
-        get_NavButton().BackgroundImage = Reporting.ImageFactory.ScaleImage(Reporting.ImageResources.Zoom_Minus_Red, 1.0, True)
+        NavButton.BackgroundImage = Reporting.ImageFactory.ScaleImage(Reporting.ImageResources.Zoom_Minus_Red, 1.0, True)
 
-        If get_ZoomTrackBar().Value >= 1030 Then
-            get_ZoomTrackBar().Value = get_ZoomTrackBar().Value - 30
-        ElseIf get_ZoomTrackBar().Value >= 1000 Then
+        If ZoomTrackBar.Value >= 1030 Then
+            ZoomTrackBar.Value = ZoomTrackBar.Value - 30
+        ElseIf ZoomTrackBar.Value >= 1000 Then
             ' From 1000-1029 this lands below 1000, at 900 + (v - 1000) * 10 / 3. For example,
             ' 1000 gives 900, which is 90 percent, and 1015 gives 950.
-            get_ZoomTrackBar().Value = get_ZoomTrackBar().Value - (get_ZoomTrackBar().Value - 1000) - (100 - ((get_ZoomTrackBar().Value - 1000) * 10) / 3)
-        ElseIf get_ZoomTrackBar().Value >= 200 Then
-            get_ZoomTrackBar().Value = get_ZoomTrackBar().Value - 100
+            ZoomTrackBar.Value = ZoomTrackBar.Value - (ZoomTrackBar.Value - 1000) - (100 - ((ZoomTrackBar.Value - 1000) * 10) / 3)
+        ElseIf ZoomTrackBar.Value >= 200 Then
+            ZoomTrackBar.Value = ZoomTrackBar.Value - 100
         Else
-            get_ZoomTrackBar().Value = 100
+            ZoomTrackBar.Value = 100
         End If
 
 
         Dim ZoomFac As Integer
-        If get_ZoomTrackBar().Value <= 1000 Then
-            ZoomFac = get_ZoomTrackBar().Value / 10
+        If ZoomTrackBar.Value <= 1000 Then
+            ZoomFac = ZoomTrackBar.Value / 10
         Else
-            ZoomFac = 100 + (get_ZoomTrackBar().Value - 1000) / 3
+            ZoomFac = 100 + (ZoomTrackBar.Value - 1000) / 3
         End If
         ' Snaps up to a multiple of 10 percent, so 95 becomes 100.
         ZoomFac = 10 * (Math.Ceiling(ZoomFac / 10))
@@ -202,16 +202,16 @@ Partial Public NotInheritable Class OutputFrm
     End Sub
     Private Sub OnZoomComboLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
-        If get_FormatComboBox().Focused = True Then SetPageFitState(_PageFit.Normal, True)
+        If FormatComboBox.Focused = True Then SetPageFitState(_PageFit.Normal, True)
 
     End Sub
     Private Sub OnZoomUpDownValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
-        If get_ZoomTrackBar().Focused = True Then
+        If ZoomTrackBar.Focused = True Then
             Dim ZoomFac As Integer
-            If get_ZoomTrackBar().Value <= 1000 Then
-                ZoomFac = get_ZoomTrackBar().Value / 10
+            If ZoomTrackBar.Value <= 1000 Then
+                ZoomFac = ZoomTrackBar.Value / 10
             Else
-                ZoomFac = 100 + (get_ZoomTrackBar().Value - 1000) / 3
+                ZoomFac = 100 + (ZoomTrackBar.Value - 1000) / 3
             End If
             If PageFit <> _PageFit.Normal Then SetPageFitState(_PageFit.Normal, False)
             UpdateZoomControls(ZoomFac)
@@ -246,7 +246,7 @@ Partial Public NotInheritable Class OutputFrm
             ' Auto-repeat starts only after the button has been held 600 ms. After that there is
             ' at most one step per 20 ms, of 10 bar units, which is 1 percent below 100 percent
             ' and about 3.3 percent above it.
-            If get_ZoomTrackBar().Value < 1900 AndAlso StopWatch.ElapsedMilliseconds >= 600 Then
+            If ZoomTrackBar.Value < 1900 AndAlso StopWatch.ElapsedMilliseconds >= 600 Then
 
                 NumMilliSecs = StopWatch.ElapsedMilliseconds - LastTime
 
@@ -261,19 +261,19 @@ Partial Public NotInheritable Class OutputFrm
 
         Do While UpdateFlag = True
 
-            If get_ZoomTrackBar().Value <= 1890 Then
-                get_ZoomTrackBar().Value = get_ZoomTrackBar().Value + 10
+            If ZoomTrackBar.Value <= 1890 Then
+                ZoomTrackBar.Value = ZoomTrackBar.Value + 10
             Else
-                get_ZoomTrackBar().Value = 1900
+                ZoomTrackBar.Value = 1900
             End If
 
 
             Dim ZoomFac As Integer
-            If get_ZoomTrackBar().Value <= 1000 Then
-                ZoomFac = get_ZoomTrackBar().Value / 10
+            If ZoomTrackBar.Value <= 1000 Then
+                ZoomFac = ZoomTrackBar.Value / 10
             Else
                 ' Assigning a Double to an Integer rounds to the nearest whole percent.
-                ZoomFac = 100 + (get_ZoomTrackBar().Value - 1000) / 3
+                ZoomFac = 100 + (ZoomTrackBar.Value - 1000) / 3
             End If
             UpdateZoomControls(ZoomFac)
 
@@ -281,7 +281,7 @@ Partial Public NotInheritable Class OutputFrm
 
             If TimeFlag = True Then
 
-                If get_ZoomTrackBar().Value < 1900 AndAlso StopWatch.ElapsedMilliseconds >= 600 Then
+                If ZoomTrackBar.Value < 1900 AndAlso StopWatch.ElapsedMilliseconds >= 600 Then
 
                     NumMilliSecs = StopWatch.ElapsedMilliseconds - LastTime
 
@@ -303,7 +303,7 @@ Partial Public NotInheritable Class OutputFrm
 
         If TimeFlag = True Then
 
-            If get_ZoomTrackBar().Value < 1900 AndAlso StopWatch.ElapsedMilliseconds >= 600 Then
+            If ZoomTrackBar.Value < 1900 AndAlso StopWatch.ElapsedMilliseconds >= 600 Then
 
                 NumMilliSecs = StopWatch.ElapsedMilliseconds - LastTime
 
@@ -318,18 +318,18 @@ Partial Public NotInheritable Class OutputFrm
 
         Do While UpdateFlag = True
 
-            If get_ZoomTrackBar().Value >= 110 Then
-                get_ZoomTrackBar().Value = get_ZoomTrackBar().Value - 10
+            If ZoomTrackBar.Value >= 110 Then
+                ZoomTrackBar.Value = ZoomTrackBar.Value - 10
             Else
-                get_ZoomTrackBar().Value = 100
+                ZoomTrackBar.Value = 100
             End If
 
 
             Dim ZoomFac As Integer
-            If get_ZoomTrackBar().Value <= 1000 Then
-                ZoomFac = get_ZoomTrackBar().Value / 10
+            If ZoomTrackBar.Value <= 1000 Then
+                ZoomFac = ZoomTrackBar.Value / 10
             Else
-                ZoomFac = 100 + (get_ZoomTrackBar().Value - 1000) / 3
+                ZoomFac = 100 + (ZoomTrackBar.Value - 1000) / 3
             End If
             UpdateZoomControls(ZoomFac)
 
@@ -339,7 +339,7 @@ Partial Public NotInheritable Class OutputFrm
 
             If TimeFlag = True Then
 
-                If get_ZoomTrackBar().Value > 100 AndAlso StopWatch.ElapsedMilliseconds >= 600 Then
+                If ZoomTrackBar.Value > 100 AndAlso StopWatch.ElapsedMilliseconds >= 600 Then
 
                     NumMilliSecs = StopWatch.ElapsedMilliseconds - LastTime
 
@@ -363,7 +363,7 @@ Partial Public NotInheritable Class OutputFrm
 
             Case OutputFrm._PageFit.Normal
 
-                Dim ZoomStr As String = get_FormatComboBox().Text.Trim
+                Dim ZoomStr As String = FormatComboBox.Text.Trim
                 ' A trailing "%" is optional. Text that is not numeric falls back to 100 percent.
                 If Strings.Right(ZoomStr, 1) = "%" Then
                     ZoomStr = Strings.Left(ZoomStr, ZoomStr.Length - 1)
@@ -407,21 +407,21 @@ Partial Public NotInheritable Class OutputFrm
 
             Case OutputFrm._PageFit.Normal
 
-                get_InfoButton().Enabled = False
-                get_BrowseButton().Enabled = True
-                get_NewButton().Enabled = True
+                InfoButton.Enabled = False
+                BrowseButton.Enabled = True
+                NewButton.Enabled = True
 
             Case OutputFrm._PageFit.FitToWidth
 
-                get_InfoButton().Enabled = True
-                get_BrowseButton().Enabled = False
-                get_NewButton().Enabled = True
+                InfoButton.Enabled = True
+                BrowseButton.Enabled = False
+                NewButton.Enabled = True
 
             Case OutputFrm._PageFit.FitToWindow
 
-                get_InfoButton().Enabled = True
-                get_BrowseButton().Enabled = True
-                get_NewButton().Enabled = False
+                InfoButton.Enabled = True
+                BrowseButton.Enabled = True
+                NewButton.Enabled = False
 
         End Select
 
@@ -450,11 +450,11 @@ Partial Public NotInheritable Class OutputFrm
         textControl1.ZoomFactor = zoom
 
         If textControl1.ZoomFactor <= 100 Then
-            get_ZoomTrackBar().Value = textControl1.ZoomFactor * 10
+            ZoomTrackBar.Value = textControl1.ZoomFactor * 10
         Else
-            get_ZoomTrackBar().Value = 1000 + ((textControl1.ZoomFactor - 100) * 3)
+            ZoomTrackBar.Value = 1000 + ((textControl1.ZoomFactor - 100) * 3)
         End If
-        get_FormatComboBox().Text = textControl1.ZoomFactor & "%"
+        FormatComboBox.Text = textControl1.ZoomFactor & "%"
 
     End Sub
     Private Sub SetViewMode(ByVal ViewType As Integer)
@@ -466,11 +466,11 @@ Partial Public NotInheritable Class OutputFrm
             Case OutputFrm._PageView.PageLayout
 
                 textControl1.ViewMode = TXTextControl.ViewMode.PageView
-                get_NewButton().Visible = True
+                NewButton.Visible = True
                 GetMenuItemTwo2().Visible = True
-                GetPanelFour().Visible = True
-                get_SaveMenuItem().Visible = True
-                get_PrintMenuItem().Visible = True
+                PanelFour.Visible = True
+                SaveMenuItem.Visible = True
+                PrintMenuItem.Visible = True
                 SixthSeparator().Visible = True
                 ' WidthDivide and HeightDivide are handed over for the current view mode.
                 ' ApplyPageFitZoom divides by them in the fit modes.
@@ -484,11 +484,11 @@ Partial Public NotInheritable Class OutputFrm
             Case OutputFrm._PageView.Continuous
 
                 textControl1.ViewMode = TXTextControl.ViewMode.Normal
-                get_NewButton().Visible = False
+                NewButton.Visible = False
                 GetMenuItemTwo2().Visible = False
-                GetPanelFour().Visible = False
-                get_SaveMenuItem().Visible = False
-                get_PrintMenuItem().Visible = False
+                PanelFour.Visible = False
+                SaveMenuItem.Visible = False
+                PrintMenuItem.Visible = False
                 SixthSeparator().Visible = False
                 Reporting.AutoReportModule.ComputeDivideRatios(ViewMode, WidthDivide, HeightDivide)
                 Dim values2 As Padding = New Padding(20, 0, 0, 0)
@@ -509,11 +509,11 @@ Partial Public NotInheritable Class OutputFrm
         Dim tfo As TXTextControl.FindOptions = New TXTextControl.FindOptions
         Dim node, node1, node2, node3 As TreeNode
         ' DoEvents lets the loading message paint before the loop below blocks the UI thread.
-        GetLabelThree().Text = "Loading Report Tree ..."
+        LabelThree.Text = "Loading Report Tree ..."
         Application.DoEvents()
 
-        get_PageTree().Visible = False
-        get_PageTree().Nodes.Clear()
+        PageTree.Visible = False
+        PageTree.Nodes.Clear()
 
         Dim j As Integer = 0
         Dim NumTargets As Integer = Me.textControl1.DocumentTargets.Count
@@ -535,7 +535,7 @@ Partial Public NotInheritable Class OutputFrm
                     j = j + 1
                     ReDim Preserve nodegroup(j)
                     nodegroup(j) = node
-                    get_PageTree().Nodes.Add(node)
+                    PageTree.Nodes.Add(node)
                 Case Else
                     If j > 0 Then
                         node1 = New TreeNode()
@@ -554,7 +554,7 @@ Partial Public NotInheritable Class OutputFrm
                         j = j + 1
                         ReDim Preserve nodegroup(j)
                         nodegroup(j) = node2
-                        get_PageTree().Nodes.Add(node2)
+                        PageTree.Nodes.Add(node2)
                         node3 = New TreeNode()
                         node3.Text = tft.Name
                         node3.Name = tft.TargetName
@@ -569,31 +569,31 @@ Partial Public NotInheritable Class OutputFrm
 
         ' Only the first top-level node whose back color equals NodeBackColor is expanded. Child
         ' nodes are not checked.
-        For Each n As TreeNode In get_PageTree().Nodes
+        For Each n As TreeNode In PageTree.Nodes
             If n.BackColor = NodeBackColor Then
                 n.Expand()
                 GoTo Exits
             End If
         Next
 Exits:
-        get_PageTree().Visible = True
-        GetLabelThree().Text = ""
+        PageTree.Visible = True
+        LabelThree.Text = ""
 
     End Sub
 
     Private Sub OnTreeMenuClosed(ByVal sender As Object, ByVal e As EventArgs)
-        get_PageContextMenu().Close()
+        PageContextMenu.Close()
     End Sub
     Private Sub OnTreeMouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
 
-        get_PageContextMenu().Close()
+        PageContextMenu.Close()
 
         If e.Button = MouseButtons.Right Then
             Dim PreviousNode As TreeNode
-            PreviousNode = get_PageTree().GetNodeAt(e.X, e.Y)
+            PreviousNode = PageTree.GetNodeAt(e.X, e.Y)
             ' A right click selects the node under the cursor before the menu opens, even when
             ' that node is Nothing.
-            get_PageTree().SelectedNode = PreviousNode
+            PageTree.SelectedNode = PreviousNode
 
             If PreviousNode Is Nothing Then Exit Sub
 
@@ -601,16 +601,16 @@ Exits:
             ' of the name, as in TreeView_Init.
             Dim nodenum As Integer = Val(PreviousNode.Name(1))
             If nodenum = 1 Then
-                get_CopyMenuItem().Text = "Delete Output (including Contents)"
-                get_ViewMenuItem().Text = "Delete All Output (including Contents)"
-                get_HelpMenuItem().Text = "Delete this and all subsequent output"
+                CopyMenuItem.Text = "Delete Output (including Contents)"
+                ViewMenuItem.Text = "Delete All Output (including Contents)"
+                HelpMenuItem.Text = "Delete this and all subsequent output"
             Else
-                get_CopyMenuItem().Text = "Delete Output (exclude Contents)"
-                get_ViewMenuItem().Text = "Delete All Output (exclude Contents)"
-                get_HelpMenuItem().Text = "Delete this and all subsequent output"
+                CopyMenuItem.Text = "Delete Output (exclude Contents)"
+                ViewMenuItem.Text = "Delete All Output (exclude Contents)"
+                HelpMenuItem.Text = "Delete this and all subsequent output"
             End If
 
-            get_PageContextMenu().Show(CType(sender, Control), New Point(e.X, e.Y))
+            PageContextMenu.Show(CType(sender, Control), New Point(e.X, e.Y))
 
         End If
     End Sub

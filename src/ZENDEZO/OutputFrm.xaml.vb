@@ -127,8 +127,8 @@ Partial Public NotInheritable Class OutputFrm
         AddHandler CopyMenuItem.Click, AddressOf OnEditMenuClick
         AddHandler ViewMenuItem.Click, AddressOf OnEditMenuClick
         AddHandler HelpMenuItem.Click, AddressOf OnEditMenuClick
-        AddHandler GetMenuItem15().Click, AddressOf OnEditMenuClick
-        AddHandler GetMenuItem16().Click, AddressOf OnEditMenuClick
+        AddHandler MenuItem15.Click, AddressOf OnEditMenuClick
+        AddHandler MenuItem16.Click, AddressOf OnEditMenuClick
     End Sub
 
 
@@ -163,10 +163,10 @@ Partial Public NotInheritable Class OutputFrm
             Case HelpMenuItem.Name
                 SelectCurrentNodeText()
                 textControl1.Clear()
-            Case GetMenuItem15().Name
+            Case MenuItem15.Name
                 PageTree.ExpandAll()
 
-            Case GetMenuItem16().Name
+            Case MenuItem16.Name
                 PageTree.CollapseAll()
         End Select
 
