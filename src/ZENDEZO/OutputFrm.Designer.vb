@@ -805,7 +805,6 @@ Partial Public NotInheritable Class OutputFrm
         Me.ToolStripSeparator11 = New System.Windows.Forms.ToolStripSeparator()
         Me.P_537_ExportToR = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator12 = New System.Windows.Forms.ToolStripSeparator()
-        Me.PreviousNode = New System.Windows.Forms.TreeNode()
         Me.BtnNew = New RenlevoControls.ButtonOrange()
         Me.BtnOpen = New RenlevoControls.ButtonOrange()
         Me.Menu_Analysis = New System.Windows.Forms.ToolStripMenuItem()
@@ -2674,10 +2673,6 @@ Partial Public NotInheritable Class OutputFrm
         '
         Me.ToolStripSeparator12.Name = "ToolStripSeparator12"
         '
-        'PreviousNode
-        '
-        Me.PreviousNode.Name = "PreviousNode"
-        '
         'BtnNew
         '
         Me.BtnNew.Name = "BtnNew"
@@ -3071,7 +3066,6 @@ Partial Public NotInheritable Class OutputFrm
         Me.Controls.Add(Me.PanelNC3)
         Me.Controls.Add(Me.Btn_New)
         Me.Controls.Add(Me.Btn_Open)
-        Me.Controls.Add(Me.PreviousNode)
         Me.Controls.Add(Me.BtnNew)
         Me.Controls.Add(Me.BtnOpen)
         Me.Controls.Add(Me.TargetTree)

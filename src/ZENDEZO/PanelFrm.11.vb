@@ -308,7 +308,7 @@ Partial Public NotInheritable Class PanelFrm
         ToolTipHelper.SetResourceImageWithToolTip(tip, tipControl, CStr(If(bCollapse, 45, 44)))
         ' The control is written back through the setters after the helper has modified it. The
         ' cast requires it to still be a ButtonNC.
-        Button1 = CType(tipControl, ButtonNC)
+        Btn_HelpCenterShow = CType(tipControl, ButtonNC)
         SetToolTip4(tip)
 
     End Sub

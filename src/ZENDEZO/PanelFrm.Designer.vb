@@ -228,7 +228,7 @@ Partial Public NotInheritable Class PanelFrm
         Return SplitContainer1
     End Function
     Friend Function GetButton1() As RenlevoControls.ButtonNC
-        Return Button1
+        Return Btn_HelpCenterShow
     End Function
     Friend Function GetCurvedPanel4() As RenlevoControls.PanelCurvedNC
         Return CurvedPanel4
