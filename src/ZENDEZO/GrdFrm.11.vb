@@ -132,9 +132,9 @@ Partial Public NotInheritable Class GrdFrm
             ' Only on high-DPI screens with a scale factor below 1, the five strip icons get a
             ' further reduction to 0.9.
             If GlobalSettings.DpiOptions.ScaleFactor < 1 Then
-                ToolButtonOne.Image = ImageFactory.ScaleImage(ToolButtonOne.Image, 0.9, False)
+                cutToolButton.Image = ImageFactory.ScaleImage(cutToolButton.Image, 0.9, False)
                 GetToolButtonTwo().Image = ImageFactory.ScaleImage(GetToolButtonTwo().Image, 0.9, False)
-                ToolButtonThree.Image = ImageFactory.ScaleImage(ToolButtonThree.Image, 0.9, False)
+                pasteToolButton.Image = ImageFactory.ScaleImage(pasteToolButton.Image, 0.9, False)
                 GetToolButtonFour().Image = ImageFactory.ScaleImage(GetToolButtonFour().Image, 0.9, False)
                 GetToolButtonFive().Image = ImageFactory.ScaleImage(GetToolButtonFive().Image, 0.9, False)
             End If
@@ -220,11 +220,11 @@ Partial Public NotInheritable Class GrdFrm
         Cursor.Current = Cursors.WaitCursor
         Dim itemName As String = CType(sender, System.Windows.Forms.ToolStripButton).Name
 
-        If itemName = ToolButtonOne.Name Then
+        If itemName = cutToolButton.Name Then
             Menu_Edit_Cut.PerformClick()
         ElseIf itemName = GetToolButtonTwo().Name Then
             Menu_Edit_Copy.PerformClick()
-        ElseIf itemName = ToolButtonThree.Name Then
+        ElseIf itemName = pasteToolButton.Name Then
             Menu_Edit_Paste.PerformClick()
         ElseIf itemName = GetToolButtonFour().Name Then
             Menu_Edit_Undo.PerformClick()

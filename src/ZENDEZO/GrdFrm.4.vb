@@ -22,9 +22,9 @@ Partial Public NotInheritable Class GrdFrm
         GrdFrmLoadedFlag = False
         ToolTipHelper.CreateToolTips(HelpToolTip, Me)
         If GlobalSettings.LicenseTypeCode <> 0 Then
-            ToolButtonOne.AutoToolTip = False
+            cutToolButton.AutoToolTip = False
             GetToolButtonTwo().AutoToolTip = False
-            ToolButtonThree.AutoToolTip = False
+            pasteToolButton.AutoToolTip = False
             GetToolButtonFour().AutoToolTip = False
             GetToolButtonFive().AutoToolTip = False
         End If

@@ -93,12 +93,12 @@ Private Sub OnContextMenuItemClick(ByVal eventSender As System.Object, ByVal eve
                 Menu_Data_VariableInfo_Format.PerformClick()
             Case Context_Edit_VarInfo_ValueLabels.Name
                 Menu_Data_VariableInfo_ValueLabel.PerformClick()
-            Case MenuItem122.Name
-                VariableInfoItem5.PerformClick()
+            Case Context_Edit_VarInfo_ValueOrder.Name
+                Menu_Data_VariableInfo_GroupOrder.PerformClick()
             Case Context_Edit_VarInfo_Transformation.Name
                 Menu_Data_VariableInfo_Transformation.PerformClick()
-            Case MenuItem13.Name
-                VariableInfoItem7.PerformClick()
+            Case Context_Edit_VarInfo_Note.Name
+                Menu_Data_VariableInfo_Note.PerformClick()
             Case Sable.Name
                 Raven.PerformClick()
             Case MenuItem142.Name
@@ -126,11 +126,11 @@ Private Sub OnContextMenuItemClick(ByVal eventSender As System.Object, ByVal eve
                     Case 4
                         Menu_Data_VariableInfo_ValueLabel.PerformClick()
                     Case 5
-                        VariableInfoItem5.PerformClick()
+                        Menu_Data_VariableInfo_GroupOrder.PerformClick()
                     Case 6
                         Menu_Data_VariableInfo_Transformation.PerformClick()
                     Case 7
-                        VariableInfoItem7.PerformClick()
+                        Menu_Data_VariableInfo_Note.PerformClick()
                     Case 8
                         Raven.PerformClick()
                     Case 9

@@ -1,5 +1,4 @@
 Namespace ZENDEZO
-<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public NotInheritable Class PanelFrm
     Inherits System.Windows.Forms.Form
 
