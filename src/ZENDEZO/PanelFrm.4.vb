@@ -102,7 +102,7 @@ Partial Public NotInheritable Class PanelFrm
 			If UseDpiScaling Then
 				Dim container As SplitContainer = GetMainSplitContainer()
 				ChartHelpers.SetSplitPanelCollapse(_tabWidth, container)
-				MainSplitContainer = container
+				splitContainerNc1 = container
 				RichTextBox_Notes.Refresh()
 				UpdateControlVisibility()
 				NoOpHandler()
@@ -147,7 +147,7 @@ Partial Public NotInheritable Class PanelFrm
 			_tabWidth = GetMainSplitContainer().SplitterDistance
 			Dim container As SplitContainer = GetMainSplitContainer()
 			ChartHelpers.SetSplitPanelCollapse(_tabWidth, container)
-			MainSplitContainer = container
+			splitContainerNc1 = container
 		End If
 	End Sub
 

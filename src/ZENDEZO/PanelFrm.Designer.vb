@@ -79,8 +79,6 @@ Partial Public NotInheritable Class PanelFrm
     Friend WithEvents OrangeButton13 As RenlevoControls.ButtonOrange
     Friend WithEvents CustomPopup40 As RenlevoControls.DropDownButtonOrangeCustomPopup
     Friend WithEvents OrangeButton12 As RenlevoControls.ButtonOrange
-    Friend WithEvents GreenButton As RenlevoControls.ButtonOrange
-    Friend WithEvents RedButton As RenlevoControls.ButtonOrange
     Friend WithEvents ButtonOrange01 As RenlevoControls.ButtonOrange
     Friend WithEvents HelpMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuItemPrimary As System.Windows.Forms.ToolStripMenuItem
@@ -130,7 +128,6 @@ Partial Public NotInheritable Class PanelFrm
     Friend WithEvents Separator05 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents Panel4 As RenlevoControls.PanelNC
     Friend WithEvents ToolsMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MainSplitContainer As RenlevoControls.SplitContainerNC
     Friend WithEvents LabelTertiary As RenlevoControls.LabelNC
     Friend WithEvents LabelStatus As RenlevoControls.LabelNC
     Friend WithEvents PanelMain As RenlevoControls.PanelNC
@@ -196,11 +193,11 @@ Partial Public NotInheritable Class PanelFrm
     Friend Sub SetContentPanel(ByVal value As RenlevoControls.PanelNC)
         ContentPanel = value
     End Sub
-    Friend Function GetGreenButton() As RenlevoControls.ButtonOrange
-        Return GreenButton
+    Friend Function GetGreenButton() As RenlevoControls.ButtonGreen
+        Return Btn_Run
     End Function
-    Friend Function GetRedButton() As RenlevoControls.ButtonOrange
-        Return RedButton
+    Friend Function GetRedButton() As RenlevoControls.ButtonRed
+        Return Btn_Abort
     End Function
     Friend Function GetToolTip2() As System.Windows.Forms.ToolTip
         Return ToolTip1
@@ -251,7 +248,7 @@ Partial Public NotInheritable Class PanelFrm
         Return ToolsMenuItem
     End Function
     Friend Function GetMainSplitContainer() As RenlevoControls.SplitContainerNC
-        Return MainSplitContainer
+        Return splitContainerNc1
     End Function
     Friend Function GetActionButton() As RenlevoControls.ButtonOrange
         Return ActionButton
@@ -724,8 +721,6 @@ Partial Public NotInheritable Class PanelFrm
         Me.OrangeButton13 = New RenlevoControls.ButtonOrange()
         Me.CustomPopup40 = New RenlevoControls.DropDownButtonOrangeCustomPopup()
         Me.OrangeButton12 = New RenlevoControls.ButtonOrange()
-        Me.GreenButton = New RenlevoControls.ButtonOrange()
-        Me.RedButton = New RenlevoControls.ButtonOrange()
         Me.ButtonOrange01 = New RenlevoControls.ButtonOrange()
         Me.HelpMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItemPrimary = New System.Windows.Forms.ToolStripMenuItem()
@@ -775,7 +770,6 @@ Partial Public NotInheritable Class PanelFrm
         Me.Separator05 = New System.Windows.Forms.ToolStripSeparator()
         Me.Panel4 = New RenlevoControls.PanelNC()
         Me.ToolsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MainSplitContainer = New RenlevoControls.SplitContainerNC()
         Me.LabelTertiary = New RenlevoControls.LabelNC()
         Me.LabelStatus = New RenlevoControls.LabelNC()
         Me.PanelMain = New RenlevoControls.PanelNC()
@@ -2578,14 +2572,6 @@ Partial Public NotInheritable Class PanelFrm
         '
         Me.OrangeButton12.Name = "OrangeButton12"
         '
-        'GreenButton
-        '
-        Me.GreenButton.Name = "GreenButton"
-        '
-        'RedButton
-        '
-        Me.RedButton.Name = "RedButton"
-        '
         'ButtonOrange01
         '
         Me.ButtonOrange01.Name = "ButtonOrange01"
@@ -2781,10 +2767,6 @@ Partial Public NotInheritable Class PanelFrm
         'ToolsMenuItem
         '
         Me.ToolsMenuItem.Name = "ToolsMenuItem"
-        '
-        'MainSplitContainer
-        '
-        Me.MainSplitContainer.Name = "MainSplitContainer"
         '
         'LabelTertiary
         '
@@ -3046,8 +3028,6 @@ Partial Public NotInheritable Class PanelFrm
         Me.Controls.Add(Me.OrangeButton13)
         Me.Controls.Add(Me.CustomPopup40)
         Me.Controls.Add(Me.OrangeButton12)
-        Me.Controls.Add(Me.GreenButton)
-        Me.Controls.Add(Me.RedButton)
         Me.Controls.Add(Me.ButtonOrange01)
         Me.Controls.Add(Me.PrintButton)
         Me.Controls.Add(Me.SaveButton)
@@ -3077,7 +3057,6 @@ Partial Public NotInheritable Class PanelFrm
         Me.Controls.Add(Me.BottomCurvedPanel)
         Me.Controls.Add(Me.TitleLabel)
         Me.Controls.Add(Me.Panel4)
-        Me.Controls.Add(Me.MainSplitContainer)
         Me.Controls.Add(Me.LabelTertiary)
         Me.Controls.Add(Me.LabelStatus)
         Me.Controls.Add(Me.PanelMain)
