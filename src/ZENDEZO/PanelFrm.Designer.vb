@@ -1580,6 +1580,8 @@ Partial Public NotInheritable Class PanelFrm
         '
         'splitContainerNc1
         '
+        Me.splitContainerNc1.Panel1.Controls.Add(Me.LeftPanel)
+        Me.splitContainerNc1.Panel2.Controls.Add(Me.PanelMain)
         Me.splitContainerNc1.Name = "splitContainerNc1"
         '
         'panelHelpCenterBack
@@ -3059,9 +3061,7 @@ Partial Public NotInheritable Class PanelFrm
         Me.Controls.Add(Me.Panel4)
         Me.Controls.Add(Me.LabelTertiary)
         Me.Controls.Add(Me.LabelStatus)
-        Me.Controls.Add(Me.PanelMain)
         Me.Controls.Add(Me.ActionButton)
-        Me.Controls.Add(Me.LeftPanel)
         Me.Controls.Add(Me.TopPanel)
         Me.Controls.Add(Me.PanelSide)
         Me.Controls.Add(Me.TopCurvedPanel)
