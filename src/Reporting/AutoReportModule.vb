@@ -433,9 +433,9 @@ Partial Module AutoReportModule
             '   The optual undo is kicks in and will delete the undo if to long.
             .TextControl1.AllowUndo = False
 
-            .get_TitleLabel().Visible = False
+            .TitleLabel.Visible = False
 
-            .get_PageTree().Visible = False
+            .PageTree.Visible = False
 
             '   Remove previous content.
             If GlobalSettings.CurrentSheetSettings.Index = 0 Then
@@ -450,7 +450,7 @@ Partial Module AutoReportModule
 
                     .TextControl1.Selection.Bold = False
 
-                    .get_PageTree().Nodes.Clear()
+                    .PageTree.Nodes.Clear()
 
                     .TextControl1.SendToBack()
 
@@ -466,7 +466,7 @@ Partial Module AutoReportModule
 
                 .TextControl1.Selection.Bold = False
 
-                .get_PageTree().Nodes.Clear()
+                .PageTree.Nodes.Clear()
 
                 .TextControl1.SendToBack()
 
@@ -573,9 +573,9 @@ Partial Module AutoReportModule
 
             GlobalSettings.ActiveOutputForm.Enabled = True
 
-            .get_TitleLabel().Visible = True
+            .TitleLabel.Visible = True
 
-            .get_PageTree().Visible = True
+            .PageTree.Visible = True
 
             .ProcNotRunning = True
 
@@ -603,7 +603,7 @@ Partial Module AutoReportModule
 
             ' Built after the caret move, so it shows the caret's page against the total page
             ' count.
-            CType(.get_TitleLabel(), Label).Text = StringTable.ReadString(278314) & .TextControl1.InputPosition.Page & StringTable.ReadString(278327) & .TextControl1.Pages
+            CType(.TitleLabel, Label).Text = StringTable.ReadString(278314) & .TextControl1.InputPosition.Page & StringTable.ReadString(278327) & .TextControl1.Pages
 
             ' Pending window messages are processed before the snapshot is taken and before undo
             ' is turned back on.

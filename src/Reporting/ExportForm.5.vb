@@ -96,7 +96,7 @@ Partial Class ExportForm
 
                 ' Widths start at fixed minimums and grow to the longest text found. Column 0 also
                 ' scans the secondary names, and column 4 scans tooltips.
-                Dim ColWidths((doc.get_PreviewSheet().RowCount) - 1) As Integer
+                Dim ColWidths((doc.PreviewSheet.RowCount) - 1) As Integer
 
                 ColWidths(0) = 9
                 ColWidths(1) = 9
@@ -105,7 +105,7 @@ Partial Class ExportForm
                 ColWidths(2) = 13
                 ColWidths(4) = 40
 
-                For ColNum = 0 To (doc.get_PreviewSheet().RowCount - 1)
+                For ColNum = 0 To (doc.PreviewSheet.RowCount - 1)
 
                     Select Case ColNum
                         Case 0
@@ -121,7 +121,7 @@ Partial Class ExportForm
 
                         Case 1 To 3, 6
                             For k = 1 To (_variableCount)
-                                TempLen = Len(ProcDataHelpers.GetCellValue(doc.get_PreviewSheet(), ColNum + 1, GlobalSettings.CurrentDataSetInfo.SelectedVars(k)))
+                                TempLen = Len(ProcDataHelpers.GetCellValue(doc.PreviewSheet, ColNum + 1, GlobalSettings.CurrentDataSetInfo.SelectedVars(k)))
                                 If TempLen > ColWidths(ColNum) Then ColWidths(ColNum) = TempLen
                             Next k
                     End Select

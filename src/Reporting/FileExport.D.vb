@@ -225,7 +225,7 @@ Partial Friend NotInheritable Class ExportForm
       If GlobalSettings.AppOptions.ShowPrompt And GlobalSettings.AppOptions.ColumnCountMode <> AppEnums.DefaultChoice.Off Then
          Return GlobalSettings.AppOptions.CachedColumnCount
       Else
-         count = AppHost.ActiveDataFactory.GetActiveForm().get_Sheet().NonEmptyColumnCount
+         count = AppHost.ActiveDataFactory.GetActiveForm().Sheet.NonEmptyColumnCount
          GlobalSettings.AppOptions.CachedColumnCount = count
          Return count 'This increases the speed for bigger files
       End If

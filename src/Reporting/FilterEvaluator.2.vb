@@ -349,7 +349,7 @@ Namespace Reporting
 						If addToUndo And (undoAction.ApplyConditions Or undoAction.ApplyValueSearch) Then
 							' The entry is inserted just ahead of the last item in the undo list
 							' rather than appended.
-							AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSpread().UndoManager.UndoList.Insert(AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSpread().UndoManager.UndoList.Count - 1, undoAction)
+							AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.UndoManager.UndoList.Insert(AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.UndoManager.UndoList.Count - 1, undoAction)
 						End If
 					End If
 				End If

@@ -20,7 +20,7 @@ Namespace Reporting
                 With AppHost.Forms.GetActiveForm()
                     ' Every path ends at the ResumeLayout below SkipReset, including the GoTo
                     ' path.
-                    AppHost.Forms.GetActiveForm().get_PreviewSpread().SuspendLayout()
+                    AppHost.Forms.GetActiveForm().PreviewSpread.SuspendLayout()
 
                     If ._groupByDefinition.IsActive Then
 
@@ -58,9 +58,9 @@ Namespace Reporting
 
                                 ' Tag True means excluded. Reading it before and after
                                 ' MarkRowFiltered shows whether this row changed state.
-                                pOrigFilter = AppHost.Forms.GetActiveForm().get_Sheet().Rows(i - 1).Tag
+                                pOrigFilter = AppHost.Forms.GetActiveForm().Sheet.Rows(i - 1).Tag
                                 MarkRowFiltered(i)
-                                pFilter = AppHost.Forms.GetActiveForm().get_Sheet().Rows(i - 1).Tag
+                                pFilter = AppHost.Forms.GetActiveForm().Sheet.Rows(i - 1).Tag
 
                                 ' A row that changed state moves between the counts. The old count
                                 ' is only decremented for rows up to pEndRow, since rows beyond it
@@ -85,18 +85,18 @@ Namespace Reporting
                             ' out of their count and clears their shading so they no longer look
                             ' filtered.
                             For i = ._groupByDefinition.Filters(0).LastRow + 1 To pEndRow
-                                AppHost.Forms.GetActiveForm().get_Sheet().Rows(i - 1).ResetBackColor()
-                                If AppHost.Forms.GetActiveForm().get_Sheet().Rows(i - 1).Tag = False Then
+                                AppHost.Forms.GetActiveForm().Sheet.Rows(i - 1).ResetBackColor()
+                                If AppHost.Forms.GetActiveForm().Sheet.Rows(i - 1).Tag = False Then
                                     ._groupByDefinition.UnfilteredRows = ._groupByDefinition.UnfilteredRows - 1
                                 Else
                                     ._groupByDefinition.FilteredRows = ._groupByDefinition.FilteredRows - 1
                                 End If
-                                AppHost.Forms.GetActiveForm().get_Sheet().Rows(i - 1).Tag = False
-                                AppHost.Forms.GetActiveForm().get_Sheet().RowHeader.Rows(i - 1).Font = New Font(AppHost.Forms.GetActiveForm().get_PreviewSpread().Font, FontStyle.Regular)
-                                AppHost.Forms.GetActiveForm().get_Sheet().RowHeader.Rows(i - 1).ForeColor = pBackColor
-                                AppHost.Forms.GetActiveForm().get_Sheet().Rows(i - 1).ForeColor = pBackColor
+                                AppHost.Forms.GetActiveForm().Sheet.Rows(i - 1).Tag = False
+                                AppHost.Forms.GetActiveForm().Sheet.RowHeader.Rows(i - 1).Font = New Font(AppHost.Forms.GetActiveForm().PreviewSpread.Font, FontStyle.Regular)
+                                AppHost.Forms.GetActiveForm().Sheet.RowHeader.Rows(i - 1).ForeColor = pBackColor
+                                AppHost.Forms.GetActiveForm().Sheet.Rows(i - 1).ForeColor = pBackColor
 
-                                AppHost.Forms.GetActiveForm().get_Sheet().Rows(i - 1).Visible = True
+                                AppHost.Forms.GetActiveForm().Sheet.Rows(i - 1).Visible = True
                             Next i
 
                             ' Skips SetFilterState so the filter stays switched on after a
@@ -109,7 +109,7 @@ Namespace Reporting
 
                 End With
             Catch ex As Exception
-                AppHost.Forms.GetActiveForm().get_PreviewSpread().ResumeLayout()
+                AppHost.Forms.GetActiveForm().PreviewSpread.ResumeLayout()
                 SeriesModule.ShowErrorMessage()
             End Try
 
@@ -121,7 +121,7 @@ SkipReset:
                 UpdateFilterButtons()
             End If
 
-            AppHost.Forms.GetActiveForm().get_PreviewSpread().ResumeLayout()
+            AppHost.Forms.GetActiveForm().PreviewSpread.ResumeLayout()
 
         End Sub
 
@@ -157,19 +157,19 @@ SkipReset:
                 EquationParser.EvaluateExpression(._groupByDefinition.Expressions(0), ._groupByDefinition.Filters(0), pValues)
 
                 If SpecialFunctions.ToDouble2(._groupByDefinition.Expressions(0).Result) <> 0 Then
-                    AppHost.Forms.GetActiveForm().get_Sheet().Rows(._groupByDefinition.Filters(0).CurrentRow - 1).ResetBackColor()
-                    AppHost.Forms.GetActiveForm().get_Sheet().Rows(._groupByDefinition.Filters(0).CurrentRow - 1).Tag = False
-                    AppHost.Forms.GetActiveForm().get_Sheet().Rows(._groupByDefinition.Filters(0).CurrentRow - 1).ForeColor = pBackColor
-                    AppHost.Forms.GetActiveForm().get_Sheet().RowHeader.Rows(._groupByDefinition.Filters(0).CurrentRow - 1).ForeColor = Color.Green
-                    AppHost.Forms.GetActiveForm().get_Sheet().RowHeader.Rows(._groupByDefinition.Filters(0).CurrentRow - 1).Font = New Font(AppHost.Forms.GetActiveForm().get_PreviewSpread().Font, FontStyle.Bold)
-                    AppHost.Forms.GetActiveForm().get_Sheet().Rows(._groupByDefinition.Filters(0).CurrentRow - 1).Visible = True
+                    AppHost.Forms.GetActiveForm().Sheet.Rows(._groupByDefinition.Filters(0).CurrentRow - 1).ResetBackColor()
+                    AppHost.Forms.GetActiveForm().Sheet.Rows(._groupByDefinition.Filters(0).CurrentRow - 1).Tag = False
+                    AppHost.Forms.GetActiveForm().Sheet.Rows(._groupByDefinition.Filters(0).CurrentRow - 1).ForeColor = pBackColor
+                    AppHost.Forms.GetActiveForm().Sheet.RowHeader.Rows(._groupByDefinition.Filters(0).CurrentRow - 1).ForeColor = Color.Green
+                    AppHost.Forms.GetActiveForm().Sheet.RowHeader.Rows(._groupByDefinition.Filters(0).CurrentRow - 1).Font = New Font(AppHost.Forms.GetActiveForm().PreviewSpread.Font, FontStyle.Bold)
+                    AppHost.Forms.GetActiveForm().Sheet.Rows(._groupByDefinition.Filters(0).CurrentRow - 1).Visible = True
                 Else
-                    AppHost.Forms.GetActiveForm().get_Sheet().Rows(._groupByDefinition.Filters(0).CurrentRow - 1).BackColor = Color.WhiteSmoke
-                    AppHost.Forms.GetActiveForm().get_Sheet().Rows(._groupByDefinition.Filters(0).CurrentRow - 1).ForeColor = Color.Gray
-                    AppHost.Forms.GetActiveForm().get_Sheet().Rows(._groupByDefinition.Filters(0).CurrentRow - 1).Tag = True
-                    AppHost.Forms.GetActiveForm().get_Sheet().RowHeader.Rows(._groupByDefinition.Filters(0).CurrentRow - 1).Font = New Font(AppHost.Forms.GetActiveForm().get_PreviewSpread().Font, FontStyle.Regular)
-                    AppHost.Forms.GetActiveForm().get_Sheet().RowHeader.Rows(._groupByDefinition.Filters(0).CurrentRow - 1).ForeColor = Color.Gray
-                    If ._groupByDefinition.HideFilteredRows Then AppHost.Forms.GetActiveForm().get_Sheet().Rows(._groupByDefinition.Filters(0).CurrentRow - 1).Visible = False
+                    AppHost.Forms.GetActiveForm().Sheet.Rows(._groupByDefinition.Filters(0).CurrentRow - 1).BackColor = Color.WhiteSmoke
+                    AppHost.Forms.GetActiveForm().Sheet.Rows(._groupByDefinition.Filters(0).CurrentRow - 1).ForeColor = Color.Gray
+                    AppHost.Forms.GetActiveForm().Sheet.Rows(._groupByDefinition.Filters(0).CurrentRow - 1).Tag = True
+                    AppHost.Forms.GetActiveForm().Sheet.RowHeader.Rows(._groupByDefinition.Filters(0).CurrentRow - 1).Font = New Font(AppHost.Forms.GetActiveForm().PreviewSpread.Font, FontStyle.Regular)
+                    AppHost.Forms.GetActiveForm().Sheet.RowHeader.Rows(._groupByDefinition.Filters(0).CurrentRow - 1).ForeColor = Color.Gray
+                    If ._groupByDefinition.HideFilteredRows Then AppHost.Forms.GetActiveForm().Sheet.Rows(._groupByDefinition.Filters(0).CurrentRow - 1).Visible = False
                 End If
             End With
 

@@ -69,28 +69,28 @@ Namespace Reporting
                 Select Case renderKinds(p4)
                     Case AppEnums.MissingPolicy.Ignore
                         ' Header cells are 0-based, so column p4 maps to cell p4 - 1.
-                        AppHost.ActiveDataFactory.GetActiveForm().get_Sheet().ColumnHeader.Cells(0, p4 - 1).Renderer = Nothing
+                        AppHost.ActiveDataFactory.GetActiveForm().Sheet.ColumnHeader.Cells(0, p4 - 1).Renderer = Nothing
 
                     Case AppEnums.MissingPolicy.Replace
-                        AppHost.ActiveDataFactory.GetActiveForm().get_Sheet().ColumnHeader.Cells(0, p4 - 1).Renderer = AppHost.ActiveDataFactory.GetActiveForm().ECHR_Trans
+                        AppHost.ActiveDataFactory.GetActiveForm().Sheet.ColumnHeader.Cells(0, p4 - 1).Renderer = AppHost.ActiveDataFactory.GetActiveForm().ECHR_Trans
 
                     Case AppEnums.MissingPolicy.Skip
-                        AppHost.ActiveDataFactory.GetActiveForm().get_Sheet().ColumnHeader.Cells(0, p4 - 1).Renderer = AppHost.ActiveDataFactory.GetActiveForm().ECHR_Filter
+                        AppHost.ActiveDataFactory.GetActiveForm().Sheet.ColumnHeader.Cells(0, p4 - 1).Renderer = AppHost.ActiveDataFactory.GetActiveForm().ECHR_Filter
 
                     Case AppEnums.MissingPolicy.DefaultValue
-                        AppHost.ActiveDataFactory.GetActiveForm().get_Sheet().ColumnHeader.Cells(0, p4 - 1).Renderer = AppHost.ActiveDataFactory.GetActiveForm().ECHR_GroupBy
+                        AppHost.ActiveDataFactory.GetActiveForm().Sheet.ColumnHeader.Cells(0, p4 - 1).Renderer = AppHost.ActiveDataFactory.GetActiveForm().ECHR_GroupBy
 
                     Case AppEnums.MissingPolicy.Fill
-                        AppHost.ActiveDataFactory.GetActiveForm().get_Sheet().ColumnHeader.Cells(0, p4 - 1).Renderer = AppHost.ActiveDataFactory.GetActiveForm().ECHR_TransFilter
+                        AppHost.ActiveDataFactory.GetActiveForm().Sheet.ColumnHeader.Cells(0, p4 - 1).Renderer = AppHost.ActiveDataFactory.GetActiveForm().ECHR_TransFilter
 
                     Case AppEnums.MissingPolicy.Warn
-                        AppHost.ActiveDataFactory.GetActiveForm().get_Sheet().ColumnHeader.Cells(0, p4 - 1).Renderer = AppHost.ActiveDataFactory.GetActiveForm().ECHR_TransGroupBy
+                        AppHost.ActiveDataFactory.GetActiveForm().Sheet.ColumnHeader.Cells(0, p4 - 1).Renderer = AppHost.ActiveDataFactory.GetActiveForm().ECHR_TransGroupBy
 
                     Case AppEnums.MissingPolicy.Strict
-                        AppHost.ActiveDataFactory.GetActiveForm().get_Sheet().ColumnHeader.Cells(0, p4 - 1).Renderer = AppHost.ActiveDataFactory.GetActiveForm().ECHR_FilterGroupBy
+                        AppHost.ActiveDataFactory.GetActiveForm().Sheet.ColumnHeader.Cells(0, p4 - 1).Renderer = AppHost.ActiveDataFactory.GetActiveForm().ECHR_FilterGroupBy
 
                     Case AppEnums.MissingPolicy.[Error]
-                        AppHost.ActiveDataFactory.GetActiveForm().get_Sheet().ColumnHeader.Cells(0, p4 - 1).Renderer = AppHost.ActiveDataFactory.GetActiveForm().ECHR_TransFilterGroupBy
+                        AppHost.ActiveDataFactory.GetActiveForm().Sheet.ColumnHeader.Cells(0, p4 - 1).Renderer = AppHost.ActiveDataFactory.GetActiveForm().ECHR_TransFilterGroupBy
 
                 End Select
             Next p4
@@ -135,7 +135,7 @@ Namespace Reporting
                             ProcDataHelpers.SetStatusMessage(StringTable.ReadString(1415842), True, True)
                         End If
 
-                        AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSpread().SuspendLayout()
+                        AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.SuspendLayout()
                         ' Renderers are set before row visibility is refreshed, so the headers
                         ' show the filter marks while rows are hidden.
                         ApplyColumnRenderers()
@@ -169,7 +169,7 @@ Namespace Reporting
 
             If Not UpdateOnly Then
                 ProcDataHelpers.SetStatusMessage("", True, True)
-                AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSpread().ResumeLayout()
+                AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.ResumeLayout()
                 Cursor.Current = Cursors.Default
             End If
 

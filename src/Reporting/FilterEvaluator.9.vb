@@ -9,13 +9,13 @@ Partial Module FilterEvaluator
 
         'Modifying grid properites, and clearing frozen columns will
         'cause datacolumn changed events - must suspend.
-        AppHost.Forms.GetActiveForm().get_PreviewSpread().SuspendLayout()
+        AppHost.Forms.GetActiveForm().PreviewSpread.SuspendLayout()
 
         'Resets all the properties of the grid that might have been changed.
 
         For r As Integer = 1 To GlobalSettings.LastRowIndex
             ' Loop counters are 1-based rows; the sheet is indexed from 0, hence r - 1.
-            AppHost.Forms.GetActiveForm().get_Sheet().Rows(r - 1).Visible = True
+            AppHost.Forms.GetActiveForm().Sheet.Rows(r - 1).Visible = True
         Next r
 
         ApplyColumnRenderers()
@@ -35,15 +35,15 @@ Partial Module FilterEvaluator
 
             'Undo anything that showed a problem
 
-            AppHost.Forms.GetActiveForm().get_Sheet().Rows(r - 1).ResetBackColor()
+            AppHost.Forms.GetActiveForm().Sheet.Rows(r - 1).ResetBackColor()
             ' Tag = True is the filter's hidden mark, read by SetFilterActive and CanShowRow;
             ' False makes the row pass the filter again.
-            AppHost.Forms.GetActiveForm().get_Sheet().Rows(r - 1).Tag = False
-            AppHost.Forms.GetActiveForm().get_Sheet().RowHeader.Rows(r - 1).Font() = _
-                            New Font(AppHost.Forms.GetActiveForm().get_PreviewSpread().Font, FontStyle.Regular)
+            AppHost.Forms.GetActiveForm().Sheet.Rows(r - 1).Tag = False
+            AppHost.Forms.GetActiveForm().Sheet.RowHeader.Rows(r - 1).Font() = _
+                            New Font(AppHost.Forms.GetActiveForm().PreviewSpread.Font, FontStyle.Regular)
             ' xColor is never assigned, so both fore colors are set to the default Color value.
-            AppHost.Forms.GetActiveForm().get_Sheet().RowHeader.Rows(r - 1).ForeColor() = xColor
-            AppHost.Forms.GetActiveForm().get_Sheet().Rows(r - 1).ForeColor = xColor
+            AppHost.Forms.GetActiveForm().Sheet.RowHeader.Rows(r - 1).ForeColor() = xColor
+            AppHost.Forms.GetActiveForm().Sheet.Rows(r - 1).ForeColor = xColor
         Next r
 
 
@@ -70,7 +70,7 @@ Partial Module FilterEvaluator
                 ChartHelpers.PollForCancel()
             End If
 
-            AppHost.Forms.GetActiveForm().get_PreviewSpread().SuspendLayout()
+            AppHost.Forms.GetActiveForm().PreviewSpread.SuspendLayout()
 
             System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
 
@@ -83,8 +83,8 @@ Partial Module FilterEvaluator
                 For r = 1 To ._groupByDefinition.ListConditions(0).ActiveRowCount
                     ' Tag is an Object compared late-bound; a row whose Tag was never set
                     ' (Nothing) does not equal True, so it stays visible.
-                    If AppHost.Forms.GetActiveForm().get_Sheet().Rows(r - 1).Tag = True Then
-                        AppHost.Forms.GetActiveForm().get_Sheet().Rows(r - 1).Visible = False
+                    If AppHost.Forms.GetActiveForm().Sheet.Rows(r - 1).Tag = True Then
+                        AppHost.Forms.GetActiveForm().Sheet.Rows(r - 1).Visible = False
                     End If
                 Next r
 
@@ -103,7 +103,7 @@ Partial Module FilterEvaluator
                 ._groupByDefinition.ShowDetails = False
 
                 For r = 1 To GlobalSettings.LastRowIndex
-                    AppHost.Forms.GetActiveForm().get_Sheet().Rows(r - 1).Visible = True
+                    AppHost.Forms.GetActiveForm().Sheet.Rows(r - 1).Visible = True
                 Next r
 
                 AppHost.Forms.GetActiveForm().GetFilterMenuItem().Checked = False
@@ -120,7 +120,7 @@ Partial Module FilterEvaluator
         End With
 
         ' Pairs with the SuspendLayout above and runs after either branch.
-        AppHost.Forms.GetActiveForm().get_PreviewSpread().ResumeLayout()
+        AppHost.Forms.GetActiveForm().PreviewSpread.ResumeLayout()
 
         System.Windows.Forms.Cursor.Current = Cursors.Default
 
@@ -186,7 +186,7 @@ Partial Module FilterEvaluator
     Sub EnsureActiveRowVisible()
         'Make sure the selected row is not a hidden row.
 
-        Dim myGrid As FarPoint.Win.Spread.SheetView = AppHost.Forms.GetActiveForm().get_Sheet()
+        Dim myGrid As FarPoint.Win.Spread.SheetView = AppHost.Forms.GetActiveForm().Sheet
 
         If AppHost.Forms.GetActiveForm()._groupByDefinition.ShowDetails And Not myGrid.Rows(myGrid.ActiveRowIndex).Visible Then
             ' Searches forward only, up to LastRowIndex - 1 (0-based). If no visible row follows,
@@ -335,7 +335,7 @@ Partial Module FilterEvaluator
         ' complete.
         If AppHost.Forms.GetActiveForm()._groupByDefinition.IsEnabled Then
             'Filtering
-            If AppHost.Forms.GetActiveForm().get_Sheet().Rows(Row - 1).Tag = True Then
+            If AppHost.Forms.GetActiveForm().Sheet.Rows(Row - 1).Tag = True Then
                 Return False
             End If
         End If

@@ -14,9 +14,9 @@ Partial Module FilterEvaluator
 
 		If varIndex < 0 Then
 
-			AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSheet().Cells(10, 0).ForeColor = Nothing
+			AppHost.ActiveDataFactory.GetActiveForm().PreviewSheet.Cells(10, 0).ForeColor = Nothing
 			AppHost.ActiveDataFactory.GetActiveForm().GetSheetView2().Cells(0, 10).ForeColor = Nothing
-			AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSheet().Cells(9, 0, 9, GlobalSettings.FirstRowIndex - 1).ForeColor = Nothing
+			AppHost.ActiveDataFactory.GetActiveForm().PreviewSheet.Cells(9, 0, 9, GlobalSettings.FirstRowIndex - 1).ForeColor = Nothing
 			AppHost.ActiveDataFactory.GetActiveForm().GetSheetView2().Cells(0, 9, GlobalSettings.FirstRowIndex - 1, 9).ForeColor = Nothing
 
 		Else
@@ -28,10 +28,10 @@ Partial Module FilterEvaluator
 				cellColor = Nothing
 			End If
 			If varIndex > 0 Then
-				AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSheet().Cells(9, varIndex - 1).ForeColor = cellColor
+				AppHost.ActiveDataFactory.GetActiveForm().PreviewSheet.Cells(9, varIndex - 1).ForeColor = cellColor
 				AppHost.ActiveDataFactory.GetActiveForm().GetSheetView2().Cells(varIndex - 1, 9).ForeColor = cellColor
 			Else
-				AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSheet().Cells(10, 0).ForeColor = cellColor
+				AppHost.ActiveDataFactory.GetActiveForm().PreviewSheet.Cells(10, 0).ForeColor = cellColor
 				AppHost.ActiveDataFactory.GetActiveForm().GetSheetView2().Cells(0, 10).ForeColor = cellColor
 			End If
 		End If

@@ -14,7 +14,7 @@ Partial Friend NotInheritable Class ImportForm
             ProcDataHelpers.SetStatusMessage(_statusPrefix & StringTable.ReadString(202759), False, True)
             SetStatusText(_statusPrefix & StringTable.ReadString(202759))
 
-            AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSpread().SuspendLayout()
+            AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.SuspendLayout()
 
             'Initialize file. See what input format is used
 
@@ -45,7 +45,7 @@ Partial Friend NotInheritable Class ImportForm
                     ProcDataHelpers.HandleSheetAction(Trim(_columnInfos(i).Tooltip), AppEnums.SettingKey.Four, i)
                 Next i
 
-                AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSpread().SuspendLayout()
+                AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.SuspendLayout()
 
                 ' Import the data:
                 Select Case SourceFile.Type
@@ -92,7 +92,7 @@ Partial Friend NotInheritable Class ImportForm
 
         ' This runs on every path, including Exit Try and a caught exception, so layout is resumed
         ' after a failed import too.
-        AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSpread().ResumeLayout()
+        AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.ResumeLayout()
 
     End Sub
 
@@ -110,23 +110,23 @@ Partial Friend NotInheritable Class ImportForm
 
         With AppHost.ActiveDataFactory.GetActiveForm()
             Try
-                .get_PreviewSpread().SuspendLayout()
+                .PreviewSpread.SuspendLayout()
                 ' Sheet columns are zero-based here, but GetColumnWidth takes a one-based index,
                 ' hence i + 1.
-                For i = 0 To .get_Sheet().NonEmptyColumnCount - 1
+                For i = 0 To .Sheet.NonEmptyColumnCount - 1
                     SetStatusText(_statusPrefix & StringTable.ReadString(424151) & i + 1)
-                    colWidth = ProcDataHelpers.GetColumnWidth(.get_Sheet(), i + 1, False, True, _autoFitLimit)
-                    .get_Sheet().Columns(i).Width = colWidth
+                    colWidth = ProcDataHelpers.GetColumnWidth(.Sheet, i + 1, False, True, _autoFitLimit)
+                    .Sheet.Columns(i).Width = colWidth
                     ' The preview copies the width just set, so both grids stay aligned.
-                    .get_PreviewSheet().Columns(i).Width = .get_Sheet().Columns(i).Width
+                    .PreviewSheet.Columns(i).Width = .Sheet.Columns(i).Width
                 Next i
             Catch ex As Exception
                 ' On any failure, all widths and heights go back to their defaults rather than
                 ' leaving a partial fit.
-                .get_Sheet().Columns(0, .get_Sheet().ColumnCount - 1).ResetWidth()
-                .get_Sheet().Rows(0, .get_Sheet().RowCount - 1).ResetHeight()
-                .get_PreviewSheet().Columns(0, .get_PreviewSheet().ColumnCount - 1).ResetWidth()
-                .get_PreviewSpread().ResumeLayout()
+                .Sheet.Columns(0, .Sheet.ColumnCount - 1).ResetWidth()
+                .Sheet.Rows(0, .Sheet.RowCount - 1).ResetHeight()
+                .PreviewSheet.Columns(0, .PreviewSheet.ColumnCount - 1).ResetWidth()
+                .PreviewSpread.ResumeLayout()
             End Try
         End With
 

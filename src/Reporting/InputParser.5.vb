@@ -241,7 +241,7 @@ Namespace Reporting
 				' A columnCount of zero or less runs no iterations and returns False.
 				For col As Integer = startColumn To lastColumn
 					' startColumn counts from 1, while sheet columns are indexed from 0.
-					If AppHost.ActiveDataFactory.GetActiveForm().get_Sheet().Columns(col - 1).Locked Then
+					If AppHost.ActiveDataFactory.GetActiveForm().Sheet.Columns(col - 1).Locked Then
 						Return True
 					End If
 				Next

@@ -6,7 +6,7 @@ Namespace Reporting
 Partial Friend Module ProcDataHelpers
     Public Sub WriteCellText(ByRef ActiveDatasheet As String, ByVal Row As Integer, ByVal Col As Integer)
 
-        WriteCellValue(AppHost.ActiveDataFactory.GetActiveForm().get_Sheet(), Row, Col, ActiveDatasheet)
+        WriteCellValue(AppHost.ActiveDataFactory.GetActiveForm().Sheet, Row, Col, ActiveDatasheet)
 
     End Sub
     ''' <summary>
@@ -247,9 +247,9 @@ Partial Friend Module ProcDataHelpers
     ''' </summary>
     Public Function GetActiveCellValue(ByVal Key As AppEnums.SettingKey, ByVal Col As Integer) As Object
         Dim Frm As ZENDEZO.GrdFrm = AppHost.ActiveDataFactory.GetActiveForm()
-        Dim Sheet As SheetView = Frm.get_PreviewSheet()
+        Dim Sheet As SheetView = Frm.PreviewSheet
         Dim V As Object = GetCellValue(Key, Col, Sheet)
-        Frm.set_PreviewSheet(Sheet)
+        Frm.PreviewSheet = Sheet
         Return V
     End Function
     ''' <summary>
@@ -302,9 +302,9 @@ Partial Friend Module ProcDataHelpers
     End Sub
     Public Sub ReadVarInfoFromActiveSheet(ByVal Key As AppEnums.SettingKey, ByVal Col As Integer, ByRef Info As AppEnums.VarInfoType)
         Dim Frm As ZENDEZO.GrdFrm = AppHost.ActiveDataFactory.GetActiveForm()
-        Dim Sheet As SheetView = Frm.get_PreviewSheet()
+        Dim Sheet As SheetView = Frm.PreviewSheet
         ReadVarInfo(Key, Col, Info, Sheet)
-        Frm.set_PreviewSheet(Sheet)
+        Frm.PreviewSheet = Sheet
     End Sub
     Public Sub ReadDataType(ByRef V As Values.ValueType)
         V.DataType = CType(GetActiveCellValue(AppEnums.SettingKey.Two, V.VarNo), Values.DataKind)

@@ -19,18 +19,18 @@ Partial Module ProcDataHelpers
             ' these three leaves the column's cell type and editor as they were.
             Case Values.DataKind.Primary
                 NumberCell = New Values.FormattedCellType(FmtValue, pColIndex)
-                CurrentGrdFrm.get_Sheet().Columns(pColIndex - 1).CellType = NumberCell
-                CurrentGrdFrm.get_Sheet().Columns(pColIndex - 1).Editor = CurrentGrdFrm.TextEditor
+                CurrentGrdFrm.Sheet.Columns(pColIndex - 1).CellType = NumberCell
+                CurrentGrdFrm.Sheet.Columns(pColIndex - 1).Editor = CurrentGrdFrm.TextEditor
 
             Case Values.DataKind.Secondary
                 FilterCell = New AppEnums.FilterState(pColIndex)
-                CurrentGrdFrm.get_Sheet().Columns(pColIndex - 1).CellType = FilterCell
-                CurrentGrdFrm.get_Sheet().Columns(pColIndex - 1).Editor = CurrentGrdFrm._groupByState
+                CurrentGrdFrm.Sheet.Columns(pColIndex - 1).CellType = FilterCell
+                CurrentGrdFrm.Sheet.Columns(pColIndex - 1).Editor = CurrentGrdFrm._groupByState
 
             Case Values.DataKind.Tertiary
                 TransformCell = New AppEnums.TransformationStore(FmtValue, pColIndex)
-                CurrentGrdFrm.get_Sheet().Columns(pColIndex - 1).CellType = TransformCell
-                CurrentGrdFrm.get_Sheet().Columns(pColIndex - 1).Editor = CurrentGrdFrm.FormatInfo
+                CurrentGrdFrm.Sheet.Columns(pColIndex - 1).CellType = TransformCell
+                CurrentGrdFrm.Sheet.Columns(pColIndex - 1).Editor = CurrentGrdFrm.FormatInfo
 
         End Select
 
@@ -50,14 +50,14 @@ Partial Module ProcDataHelpers
 
         ' Headers are measured unless pSkipHeader is set. The default width is the floor, and
         ' there is no cap.
-        AppHost.Forms.GetActiveForm().get_Sheet().Columns(pColIndex - 1).Width = GetColumnWidth(AppHost.Forms.GetActiveForm().get_Sheet(), pColIndex, pSkipHeader, True, 0)
+        AppHost.Forms.GetActiveForm().Sheet.Columns(pColIndex - 1).Width = GetColumnWidth(AppHost.Forms.GetActiveForm().Sheet, pColIndex, pSkipHeader, True, 0)
 
         ' The preview sheet copies the main sheet's width, so the main sheet must be sized first.
-        AppHost.Forms.GetActiveForm().get_PreviewSheet().Columns(pColIndex - 1).Width = AppHost.Forms.GetActiveForm().get_Sheet().Columns(pColIndex - 1).Width
+        AppHost.Forms.GetActiveForm().PreviewSheet.Columns(pColIndex - 1).Width = AppHost.Forms.GetActiveForm().Sheet.Columns(pColIndex - 1).Width
 
         ' The GetSheetView sheet is resized only while DescStatShowingFlag is set.
         If AppHost.Forms.GetActiveForm().DescStatShowingFlag Then
-            AppHost.Forms.GetActiveForm().GetSheetView().Columns(pColIndex - 1).Width = AppHost.Forms.GetActiveForm().get_Sheet().Columns(pColIndex - 1).Width
+            AppHost.Forms.GetActiveForm().GetSheetView().Columns(pColIndex - 1).Width = AppHost.Forms.GetActiveForm().Sheet.Columns(pColIndex - 1).Width
         End If
 
     End Sub
@@ -66,14 +66,14 @@ Partial Module ProcDataHelpers
     '===============================================================================================================================================
     Public Function GetEffectiveColumnCount() As Integer
 
-        Dim ColCount As Integer = AppHost.Forms.GetActiveForm().get_Sheet().NonEmptyColumnCount
+        Dim ColCount As Integer = AppHost.Forms.GetActiveForm().Sheet.NonEmptyColumnCount
 
         ' A locked column between the non-empty columns and GlobalSettings.FirstRowIndex - 1
         ' (0-based) extends the count to include it, and the last such column wins. Example: with
         ' 3 non-empty columns, FirstRowIndex 10 and index 6 locked, the result is 7. Nothing is
         ' checked when the count already reaches FirstRowIndex.
         For I As Integer = ColCount To GlobalSettings.FirstRowIndex - 1
-            If AppHost.Forms.GetActiveForm().get_Sheet().Columns(I).Locked Then
+            If AppHost.Forms.GetActiveForm().Sheet.Columns(I).Locked Then
                 ColCount = I + 1
             End If
         Next I
@@ -84,7 +84,7 @@ Partial Module ProcDataHelpers
 
     Public Function GetNonEmptyColumnCount() As Integer
 
-        Return AppHost.Forms.GetActiveForm().get_Sheet().NonEmptyColumnCount
+        Return AppHost.Forms.GetActiveForm().Sheet.NonEmptyColumnCount
 
     End Function
 
@@ -118,8 +118,8 @@ Partial Module ProcDataHelpers
             LastRow = 0
         Else
             For RowIndex As Integer = pStartRow To 1 Step -1
-                If GetCellValue(AppHost.Forms.GetActiveForm().get_Sheet(), RowIndex, pColIndex) IsNot Nothing Then
-                    ValueTypeCode = System.Type.GetTypeCode(GetCellValue(AppHost.Forms.GetActiveForm().get_Sheet(), RowIndex, pColIndex).GetType())
+                If GetCellValue(AppHost.Forms.GetActiveForm().Sheet, RowIndex, pColIndex) IsNot Nothing Then
+                    ValueTypeCode = System.Type.GetTypeCode(GetCellValue(AppHost.Forms.GetActiveForm().Sheet, RowIndex, pColIndex).GetType())
                 Else
                     ValueTypeCode = 0
                 End If
@@ -226,7 +226,7 @@ Partial Module ProcDataHelpers
     '===============================================================================================================================================
     '===============================================================================================================================================
     Public Function GetNonEmptyRowCount() As Integer
-        Dim RowCount As Integer = AppHost.Forms.GetActiveForm().get_Sheet().NonEmptyRowCount
+        Dim RowCount As Integer = AppHost.Forms.GetActiveForm().Sheet.NonEmptyRowCount
         Return RowCount
     End Function
 
@@ -305,7 +305,7 @@ Partial Module ProcDataHelpers
 
             ' Only the active form's main sheet takes its format from variable info. Other sheets
             ' choose a format from the column Tag.
-            If pSheetView Is AppHost.Forms.GetActiveForm().get_Sheet() Then
+            If pSheetView Is AppHost.Forms.GetActiveForm().Sheet Then
                 ReadVarInfoFromActiveSheet(AppEnums.SettingKey.Minus1, pColIndex, VarInfo)
                 FmtString = VarInfo.Format
                 Select Case VarInfo.DataType

@@ -115,14 +115,14 @@ Partial Module ProcDataHelpers
 		Dim iColumn As Integer
 		If AppHost.ActiveDataFactory.GetActiveForm()._activeViewKind = AppEnums.ActiveTarget.Pressed Then
 			If AppHost.ActiveDataFactory.GetActiveForm().SplitMode = AppEnums.DataStore.Disabled Then
-				iColumn = AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSheet().ActiveColumnIndex + 1
+				iColumn = AppHost.ActiveDataFactory.GetActiveForm().PreviewSheet.ActiveColumnIndex + 1
 			Else
                 iColumn = AppHost.ActiveDataFactory.GetActiveForm().GetSheetView2().ActiveRowIndex + 1
 			End If
 		ElseIf AppHost.ActiveDataFactory.GetActiveForm()._activeViewKind = AppEnums.ActiveTarget.Disabled Then
             iColumn = AppHost.ActiveDataFactory.GetActiveForm().GetSheetView().ActiveColumnIndex + 1
 		Else
-            iColumn = AppHost.ActiveDataFactory.GetActiveForm().get_Sheet().ActiveColumnIndex + 1
+            iColumn = AppHost.ActiveDataFactory.GetActiveForm().Sheet.ActiveColumnIndex + 1
         End If
 		Return iColumn
 	End Function
@@ -140,7 +140,7 @@ Partial Module ProcDataHelpers
 		If AppHost.ActiveDataFactory.GetActiveForm()._columnSelection.RowCount > 0 Then
             For dIndex As Integer = 1 To dC
                 ' Columns is 0-based while dIndex is 1-based.
-                If Not AppHost.ActiveDataFactory.GetActiveForm().get_Sheet().Columns(dIndex - 1).Locked Then
+                If Not AppHost.ActiveDataFactory.GetActiveForm().Sheet.Columns(dIndex - 1).Locked Then
                     dW = FindLastFilledRow(dIndex, dMinWidth)
                     If dW > dMaxWidth Then
                         dMaxWidth = dW
@@ -324,12 +324,12 @@ Partial Module ProcDataHelpers
 		Dim SS1 As ZENDEZO.GrdFrm = AppHost.ActiveDataFactory.GetActiveForm()
 		
 		Cursor.Current = Cursors.WaitCursor
-		SS1.get_PreviewSpread().SuspendLayout()
+		SS1.PreviewSpread.SuspendLayout()
         Dim undoAction As New UndoGroupAction(dRowStart)
         ' The entry goes in just before the last one. The list must already hold an entry; with an
         ' empty list the index is -1.
-        SS1.get_PreviewSpread().UndoManager.UndoList.Insert(SS1.get_PreviewSpread().UndoManager.UndoList.Count - 1, undoAction)
-        SS1.get_PreviewSpread().ResumeLayout()
+        SS1.PreviewSpread.UndoManager.UndoList.Insert(SS1.PreviewSpread.UndoManager.UndoList.Count - 1, undoAction)
+        SS1.PreviewSpread.ResumeLayout()
 		SS1 = Nothing
 	End Sub
 	

@@ -132,7 +132,7 @@ Partial Module ProcDataHelpers
             For i = 1 To ncomls
                 ' A column with no filled rows is still counted as a grouping column and is also
                 ' reported in the error message.
-                If FindLastFilledRow(AppHost.ActiveDataFactory.GetActiveForm().get_Sheet(), IndexList(i)) = 0 Then
+                If FindLastFilledRow(AppHost.ActiveDataFactory.GetActiveForm().Sheet, IndexList(i)) = 0 Then
                     nerr += 1
                     ReDim Preserve ErrCols(nerr)
                     ErrCols(nerr) = IndexList(i)
@@ -182,7 +182,7 @@ Partial Module ProcDataHelpers
                         End If
                     End If
                     If incorrect Then
-                        If FindLastFilledRow(AppHost.ActiveDataFactory.GetActiveForm().get_Sheet(), KL) = 0 Then
+                        If FindLastFilledRow(AppHost.ActiveDataFactory.GetActiveForm().Sheet, KL) = 0 Then
                             nerr += 1
                             ReDim Preserve ErrCols(nerr)
                             ErrCols(nerr) = KL
@@ -297,8 +297,8 @@ Partial Module ProcDataHelpers
 		For i = 1 To GlobalSettings.FirstRowIndex
 			' Only columns painted with exactly this colour are reset, so other custom colours
 			' stay. Sheet columns are zero-based and group indices are one-based.
-			If AppHost.ActiveDataFactory.GetActiveForm().get_Sheet().Columns(i - 1).BackColor = ErrorColor Then
-				AppHost.ActiveDataFactory.GetActiveForm().get_Sheet().Columns(i - 1).ResetBackColor()
+			If AppHost.ActiveDataFactory.GetActiveForm().Sheet.Columns(i - 1).BackColor = ErrorColor Then
+				AppHost.ActiveDataFactory.GetActiveForm().Sheet.Columns(i - 1).ResetBackColor()
 			End If
 		Next i
 		Dim GB As AppEnums.GroupBySystemType
@@ -310,8 +310,8 @@ Partial Module ProcDataHelpers
 				col = GB.inGroupByColumns(j)
 				' OldColor is never assigned, so only columns whose back colour equals its default
 				' value are painted.
-				If AppHost.ActiveDataFactory.GetActiveForm().get_Sheet().Columns(col - 1).BackColor = OldColor Then
-					AppHost.ActiveDataFactory.GetActiveForm().get_Sheet().Columns(col - 1).BackColor = ErrorColor
+				If AppHost.ActiveDataFactory.GetActiveForm().Sheet.Columns(col - 1).BackColor = OldColor Then
+					AppHost.ActiveDataFactory.GetActiveForm().Sheet.Columns(col - 1).BackColor = ErrorColor
 				End If
 			Next j
 		End If
@@ -364,7 +364,7 @@ Partial Module ProcDataHelpers
 		If NewKeyList <> InitialKeyList Then
 			ReDim Preserve Dum9(ncomls)
             Dim UndoRec As New CellRangeGroupUndoAction(ncomls, Dum9)
-            AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSpread().UndoManager.PerformUndoAction(UndoRec)
+            AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.UndoManager.PerformUndoAction(UndoRec)
 		End If
 
 	End Sub

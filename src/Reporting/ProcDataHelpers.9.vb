@@ -72,7 +72,7 @@ Partial Module ProcDataHelpers
                     .SetSheetView2(aSheet)
                 End With
                 ' Rows are marked only when FindLastFilledRow reports a filled row above 0.
-                Dim _RowNum As Integer = FindLastFilledRow(GrdFrm.get_Sheet(), _ServeCo)
+                Dim _RowNum As Integer = FindLastFilledRow(GrdFrm.Sheet, _ServeCo)
                 If _RowNum > 0 Then
                     Dim row As Integer
                     For row = 1 To heSpread.RowCount
@@ -110,10 +110,10 @@ Partial Module ProcDataHelpers
         Dim GrdFrm As ZENDEZO.GrdFrm = AppHost.ActiveDataFactory.GetActiveForm()
         Dim i_Spread As FarPoint.Win.Spread.SheetView
         With DataRec
-            i_Spread = GrdFrm.get_Sheet()
+            i_Spread = GrdFrm.Sheet
             GetSheetValue = ResolveCellValue(i_Spread, DataRec)
         End With
-        GrdFrm.set_Sheet(i_Spread)
+        GrdFrm.Sheet = i_Spread
     End Function
 
     ''' <summary>
@@ -487,7 +487,7 @@ Partial Module ProcDataHelpers
         Try
             ' Always reads from the active form's sheet, so the active form must be the one
             ' DataRec refers to.
-            retval = GetCellValue(AppHost.ActiveDataFactory.GetActiveForm().get_Sheet(), DataRec.Row, DataRec.VarNo)
+            retval = GetCellValue(AppHost.ActiveDataFactory.GetActiveForm().Sheet, DataRec.Row, DataRec.VarNo)
             If Not retval Is Nothing Then
                 '----- Retrieve a value from the Viewspread or ' the text
                 Select Case VarType(retval)

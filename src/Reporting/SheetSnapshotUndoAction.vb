@@ -42,7 +42,7 @@ Namespace Reporting
             AppHost.ActiveDataFactory.GetActiveForm()._autoRecalcFlag = True
             ' With no cases, the grid has no rows to clear before the report is written.
             If _state.NumCases > 0 Then
-               AppHost.ActiveDataFactory.GetActiveForm().get_Sheet().ClearRange(0, _state.NumOutputColumns - 1, _state.NumCases, _state.NumVariables, True)
+               AppHost.ActiveDataFactory.GetActiveForm().Sheet.ClearRange(0, _state.NumOutputColumns - 1, _state.NumCases, _state.NumVariables, True)
             End If
             ' _validationFlag is read only after this call. SaveUndoState has already run by then,
             ' which is why it saves the summary row regardless of the flag.
@@ -57,17 +57,17 @@ Namespace Reporting
 
             ' Only one preview cell becomes active, in the order notes, then summary, then header.
             If _state.ShowNotes Then
-               AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSheet().SetActiveCell(_notesRange.Row, _notesRange.Column)
+               AppHost.ActiveDataFactory.GetActiveForm().PreviewSheet.SetActiveCell(_notesRange.Row, _notesRange.Column)
             ElseIf _validationFlag = True Then
-               AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSheet().SetActiveCell(_summaryRange.Row, _summaryRange.Column)
+               AppHost.ActiveDataFactory.GetActiveForm().PreviewSheet.SetActiveCell(_summaryRange.Row, _summaryRange.Column)
             ElseIf (_state.ShowHeader = True) Then
-               AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSheet().SetActiveCell(_headerRange.Row, _headerRange.Column)
+               AppHost.ActiveDataFactory.GetActiveForm().PreviewSheet.SetActiveCell(_headerRange.Row, _headerRange.Column)
             End If
 
-            AppHost.ActiveDataFactory.GetActiveForm().get_Sheet().SetActiveCell(_outputRange.Row, _outputRange.Column)
+            AppHost.ActiveDataFactory.GetActiveForm().Sheet.SetActiveCell(_outputRange.Row, _outputRange.Column)
             FilterEvaluator.EnsureActiveRowVisible()
-            AppHost.ActiveDataFactory.GetActiveForm().get_Sheet().Models.Selection.ClearSelection()
-            AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSheet().Models.Selection.ClearSelection()
+            AppHost.ActiveDataFactory.GetActiveForm().Sheet.Models.Selection.ClearSelection()
+            AppHost.ActiveDataFactory.GetActiveForm().PreviewSheet.Models.Selection.ClearSelection()
 
             Dim rowViewport As Integer
             Dim activeForm As ZENDEZO.GrdFrm
@@ -76,18 +76,18 @@ Namespace Reporting
                ' Ranges with no rows or no columns are left unselected.
                If ((.RowCount > 0) And (.ColumnCount > 0)) Then
                   activeForm = AppHost.ActiveDataFactory.GetActiveForm()
-                  sheet = activeForm.get_Sheet()
+                  sheet = activeForm.Sheet
                   ProcDataHelpers.SelectSheetRange(sheet, .Row, .Column, .RowCount, .ColumnCount)
-                  activeForm.set_Sheet(sheet)
+                  activeForm.Sheet = sheet
                End If
             End With
             If (_state.ShowNotes = True) Then
                With _notesRange
                   If ((.RowCount > 0) And (.ColumnCount > 0)) Then
                      activeForm = AppHost.ActiveDataFactory.GetActiveForm()
-                     sheet = activeForm.get_PreviewSheet()
+                     sheet = activeForm.PreviewSheet
                      ProcDataHelpers.SelectSheetRange(sheet, .Row, .Column, .RowCount, .ColumnCount)
-                     activeForm.set_PreviewSheet(sheet)
+                     activeForm.PreviewSheet = sheet
                   End If
                End With
             End If
@@ -95,9 +95,9 @@ Namespace Reporting
                With _summaryRange
                   If ((.RowCount > 0) And (.ColumnCount > 0)) Then
                      activeForm = AppHost.ActiveDataFactory.GetActiveForm()
-                     sheet = activeForm.get_PreviewSheet()
+                     sheet = activeForm.PreviewSheet
                      ProcDataHelpers.SelectSheetRange(sheet, .Row, .Column, .RowCount, .ColumnCount)
-                     activeForm.set_PreviewSheet(sheet)
+                     activeForm.PreviewSheet = sheet
                   End If
                End With
             End If
@@ -105,27 +105,27 @@ Namespace Reporting
                With _headerRange
                   If ((.RowCount > 0) And (.ColumnCount > 0)) Then
                      activeForm = AppHost.ActiveDataFactory.GetActiveForm()
-                     sheet = activeForm.get_PreviewSheet()
+                     sheet = activeForm.PreviewSheet
                      ProcDataHelpers.SelectSheetRange(sheet, .Row, .Column, .RowCount, .ColumnCount)
-                     activeForm.set_PreviewSheet(sheet)
+                     activeForm.PreviewSheet = sheet
                   End If
                End With
             End If
 
-            columnViewport = AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSpread().GetActiveColumnViewportIndex()
-            rowViewport = AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSpread().GetActiveRowViewportIndex()
+            columnViewport = AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.GetActiveColumnViewportIndex()
+            rowViewport = AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.GetActiveRowViewportIndex()
             firstColumn = _outputRange.Column
             lastColumn = _outputRange.Column + _outputRange.ColumnCount - 1
             ' The last column is scrolled into view first and the first column second. When the
             ' range is wider than the viewport, the first column still ends up visible.
-            AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSpread().ShowColumn(columnViewport, lastColumn, FarPoint.Win.Spread.HorizontalPosition.Nearest)
-            AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSpread().ShowColumn(columnViewport, firstColumn, FarPoint.Win.Spread.HorizontalPosition.Nearest)
-            AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSpread().ShowRow(rowViewport, 0, FarPoint.Win.Spread.VerticalPosition.Nearest)
+            AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.ShowColumn(columnViewport, lastColumn, FarPoint.Win.Spread.HorizontalPosition.Nearest)
+            AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.ShowColumn(columnViewport, firstColumn, FarPoint.Win.Spread.HorizontalPosition.Nearest)
+            AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.ShowRow(rowViewport, 0, FarPoint.Win.Spread.VerticalPosition.Nearest)
             AppHost.ActiveDataFactory.GetActiveForm()._dataProcessor = AppEnums.DataProcessor.Read
             AppHost.ActiveDataFactory.GetActiveForm()._autoRecalcFlag = False
             ' Set only after a complete write, so later calls skip the snapshot.
             _stateSaved = True
-            Dim fS As Boolean = AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSpread().Focus()
+            Dim fS As Boolean = AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.Focus()
             Return True
          End If
          Return False
@@ -147,7 +147,7 @@ Namespace Reporting
             For col = 1 To _state.NumVariables
                ' Handles are one-based and sheet columns zero-based, so handle 3 reads column 2.
                ' CInt rounds half to even, for example 64.5 to 64 and 65.5 to 66.
-               _columnWidths(col) = CInt(AppHost.ActiveDataFactory.GetActiveForm().get_Sheet().Columns(_state.VarHandles(col) - 1).Width)
+               _columnWidths(col) = CInt(AppHost.ActiveDataFactory.GetActiveForm().Sheet.Columns(_state.VarHandles(col) - 1).Width)
             Next
 
             Dim activeForm As ZENDEZO.GrdFrm
@@ -158,11 +158,11 @@ Namespace Reporting
             _gridRange = New FarPoint.Win.Spread.Model.CellRange(0, _state.NumOutputColumns - 1, _state.NumCases, _state.NumVariables)
             With _gridRange
                If (Not (_gridRange) Is Nothing) Then
-                  If _gridRange.IsValidRange(AppHost.ActiveDataFactory.GetActiveForm().get_Sheet(), False) Then
+                  If _gridRange.IsValidRange(AppHost.ActiveDataFactory.GetActiveForm().Sheet, False) Then
                      activeForm = AppHost.ActiveDataFactory.GetActiveForm()
-                     sheet = activeForm.get_Sheet()
+                     sheet = activeForm.Sheet
                      _gridText = SheetFileHelpers.ExportRangeToTempFile(sheet, _gridRange, StringTable.ReadString(1452742))
-                     activeForm.set_Sheet(sheet)
+                     activeForm.Sheet = sheet
                      ' An empty export counts as failure, so no report is written over unsaved
                      ' cells.
                      If _gridText = "" Then Return False
@@ -178,11 +178,11 @@ Namespace Reporting
                End If
                With _notesRange
                   If (Not (_notesRange) Is Nothing) Then
-                     If _notesRange.IsValidRange(AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSheet(), False) Then
+                     If _notesRange.IsValidRange(AppHost.ActiveDataFactory.GetActiveForm().PreviewSheet, False) Then
                         activeForm = AppHost.ActiveDataFactory.GetActiveForm()
-                        sheet = activeForm.get_PreviewSheet()
+                        sheet = activeForm.PreviewSheet
                         _notesText = SheetFileHelpers.ExportRangeToTempFile(sheet, _notesRange, StringTable.ReadString(1452767))
-                        activeForm.set_PreviewSheet(sheet)
+                        activeForm.PreviewSheet = sheet
                         If _notesText = "" Then Return False
                      Else
                         Return False
@@ -196,11 +196,11 @@ Namespace Reporting
             If (_summaryRange Is Nothing) Then _summaryRange = New FarPoint.Win.Spread.Model.CellRange(2, _state.NumOutputColumns - 1, 1, _state.NumVariables)
             With _summaryRange
                If (Not (_summaryRange) Is Nothing) Then
-                  If _summaryRange.IsValidRange(AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSheet(), False) Then
+                  If _summaryRange.IsValidRange(AppHost.ActiveDataFactory.GetActiveForm().PreviewSheet, False) Then
                      activeForm = AppHost.ActiveDataFactory.GetActiveForm()
-                     sheet = activeForm.get_PreviewSheet()
+                     sheet = activeForm.PreviewSheet
                      _summaryText = SheetFileHelpers.ExportRangeToTempFile(sheet, _summaryRange, StringTable.ReadString(1452800))
-                     activeForm.set_PreviewSheet(sheet)
+                     activeForm.PreviewSheet = sheet
                      If _summaryText = "" Then Return False
                   Else
                      Return False
@@ -216,11 +216,11 @@ Namespace Reporting
                End If
                With _headerRange
                   If (Not (_headerRange) Is Nothing) Then
-                     If _headerRange.IsValidRange(AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSheet(), False) Then
+                     If _headerRange.IsValidRange(AppHost.ActiveDataFactory.GetActiveForm().PreviewSheet, False) Then
                         activeForm = AppHost.ActiveDataFactory.GetActiveForm()
-                        sheet = activeForm.get_PreviewSheet()
+                        sheet = activeForm.PreviewSheet
                         _headerText = SheetFileHelpers.ExportRangeToTempFile(sheet, _headerRange, StringTable.ReadString(1452841))
-                        activeForm.set_PreviewSheet(sheet)
+                        activeForm.PreviewSheet = sheet
                         If _headerText = "" Then Return False
                      Else
                         Return False
@@ -238,34 +238,34 @@ Namespace Reporting
       Public Overrides Function Undo(ByVal sender As Object) As Boolean
          AppHost.ActiveDataFactory.GetActiveForm()._autoRecalcFlag = True
          If _state.ShowNotes Then
-            AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSheet().SetActiveCell(_notesRange.Row, _notesRange.Column)
+            AppHost.ActiveDataFactory.GetActiveForm().PreviewSheet.SetActiveCell(_notesRange.Row, _notesRange.Column)
          ElseIf _validationFlag = True Then
-            AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSheet().SetActiveCell(_summaryRange.Row, _summaryRange.Column)
+            AppHost.ActiveDataFactory.GetActiveForm().PreviewSheet.SetActiveCell(_summaryRange.Row, _summaryRange.Column)
          ElseIf (_state.ShowHeader = True) Then
-            AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSheet().SetActiveCell(_headerRange.Row, _headerRange.Column)
+            AppHost.ActiveDataFactory.GetActiveForm().PreviewSheet.SetActiveCell(_headerRange.Row, _headerRange.Column)
          End If
-         AppHost.ActiveDataFactory.GetActiveForm().get_Sheet().SetActiveCell(_gridRange.Row, _gridRange.Column)
+         AppHost.ActiveDataFactory.GetActiveForm().Sheet.SetActiveCell(_gridRange.Row, _gridRange.Column)
          FilterEvaluator.EnsureActiveRowVisible()
-         AppHost.ActiveDataFactory.GetActiveForm().get_Sheet().Models.Selection.ClearSelection()
-         AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSheet().Models.Selection.ClearSelection()
+         AppHost.ActiveDataFactory.GetActiveForm().Sheet.Models.Selection.ClearSelection()
+         AppHost.ActiveDataFactory.GetActiveForm().PreviewSheet.Models.Selection.ClearSelection()
 
          Dim activeForm As ZENDEZO.GrdFrm
          Dim sheet As FarPoint.Win.Spread.SheetView
          With _gridRange
             If ((.RowCount > 0) And (.ColumnCount > 0)) Then
                activeForm = AppHost.ActiveDataFactory.GetActiveForm()
-               sheet = activeForm.get_Sheet()
+               sheet = activeForm.Sheet
                ProcDataHelpers.SelectSheetRange(sheet, .Row, .Column, .RowCount, .ColumnCount)
-               activeForm.set_Sheet(sheet)
+               activeForm.Sheet = sheet
             End If
          End With
          If _state.ShowNotes = True Then
             With _notesRange
                If ((.RowCount > 0) And (.ColumnCount > 0)) Then
                   activeForm = AppHost.ActiveDataFactory.GetActiveForm()
-                  sheet = activeForm.get_PreviewSheet()
+                  sheet = activeForm.PreviewSheet
                   ProcDataHelpers.SelectSheetRange(sheet, .Row, .Column, .RowCount, .ColumnCount)
-                  activeForm.set_PreviewSheet(sheet)
+                  activeForm.PreviewSheet = sheet
                End If
             End With
          End If
@@ -273,9 +273,9 @@ Namespace Reporting
             With _summaryRange
                If ((.RowCount > 0) And (.ColumnCount > 0)) Then
                   activeForm = AppHost.ActiveDataFactory.GetActiveForm()
-                  sheet = activeForm.get_PreviewSheet()
+                  sheet = activeForm.PreviewSheet
                   ProcDataHelpers.SelectSheetRange(sheet, .Row, .Column, .RowCount, .ColumnCount)
-                  activeForm.set_PreviewSheet(sheet)
+                  activeForm.PreviewSheet = sheet
                End If
             End With
          End If
@@ -283,39 +283,39 @@ Namespace Reporting
             With _headerRange
                If ((.RowCount > 0) And (.ColumnCount > 0)) Then
                   activeForm = AppHost.ActiveDataFactory.GetActiveForm()
-                  sheet = activeForm.get_PreviewSheet()
+                  sheet = activeForm.PreviewSheet
                   ProcDataHelpers.SelectSheetRange(sheet, .Row, .Column, .RowCount, .ColumnCount)
-                  activeForm.set_PreviewSheet(sheet)
+                  activeForm.PreviewSheet = sheet
                End If
             End With
          End If
 
          ' The summary row is restored before the data grid is cleared and refilled.
          If (_validationFlag = True) Then
-            If _summaryRange.IsValidRange(AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSheet(), False) Then
+            If _summaryRange.IsValidRange(AppHost.ActiveDataFactory.GetActiveForm().PreviewSheet, False) Then
                If _summaryText <> "" Then
                   activeForm = AppHost.ActiveDataFactory.GetActiveForm()
-                  sheet = activeForm.get_PreviewSheet()
+                  sheet = activeForm.PreviewSheet
                   SheetFileHelpers.PasteTextToRange(sheet, _summaryRange, _summaryText, True)
-                  activeForm.set_PreviewSheet(sheet)
+                  activeForm.PreviewSheet = sheet
                End If
             Else
                Return False
             End If
          End If
          activeForm = AppHost.ActiveDataFactory.GetActiveForm()
-         sheet = activeForm.get_Sheet()
+         sheet = activeForm.Sheet
          ' The clear uses _outputRange's row count rather than _gridRange's. Report rows beyond
          ' the NumCases saved rows are therefore removed too.
          ProcDataHelpers.ClearSheetRange(sheet, 0, _state.NumOutputColumns - 1, _outputRange.RowCount, _state.NumVariables, True)
-         activeForm.set_Sheet(sheet)
+         activeForm.Sheet = sheet
 
-         If _gridRange.IsValidRange(AppHost.ActiveDataFactory.GetActiveForm().get_Sheet(), False) Then
+         If _gridRange.IsValidRange(AppHost.ActiveDataFactory.GetActiveForm().Sheet, False) Then
             If _gridText <> "" Then
                activeForm = AppHost.ActiveDataFactory.GetActiveForm()
-               sheet = activeForm.get_Sheet()
+               sheet = activeForm.Sheet
                SheetFileHelpers.PasteTextToRange(sheet, _gridRange, _gridText, True)
-               activeForm.set_Sheet(sheet)
+               activeForm.Sheet = sheet
             End If
          Else
             Return False
@@ -329,24 +329,24 @@ Namespace Reporting
 
 
          If _state.ShowNotes = True Then
-            If _notesRange.IsValidRange(AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSheet(), False) Then
+            If _notesRange.IsValidRange(AppHost.ActiveDataFactory.GetActiveForm().PreviewSheet, False) Then
                If _notesText <> "" Then
                   activeForm = AppHost.ActiveDataFactory.GetActiveForm()
-                  sheet = activeForm.get_PreviewSheet()
+                  sheet = activeForm.PreviewSheet
                   SheetFileHelpers.PasteTextToRange(sheet, _notesRange, _notesText, True)
-                  activeForm.set_PreviewSheet(sheet)
+                  activeForm.PreviewSheet = sheet
                End If
             Else
                Return False
             End If
          End If
          If _state.ShowHeader = True Then
-            If _headerRange.IsValidRange(AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSheet(), False) Then
+            If _headerRange.IsValidRange(AppHost.ActiveDataFactory.GetActiveForm().PreviewSheet, False) Then
                If _headerText <> "" Then
                   activeForm = AppHost.ActiveDataFactory.GetActiveForm()
-                  sheet = activeForm.get_PreviewSheet()
+                  sheet = activeForm.PreviewSheet
                   SheetFileHelpers.PasteTextToRange(sheet, _headerRange, _headerText, True)
-                  activeForm.set_PreviewSheet(sheet)
+                  activeForm.PreviewSheet = sheet
                End If
             Else
                Return False
@@ -358,14 +358,14 @@ Namespace Reporting
          For col = 1 To _state.NumVariables
             ' The same saved width goes to the data sheet and the preview sheet. A third view gets
             ' it only while DescStatShowingFlag is set.
-            AppHost.ActiveDataFactory.GetActiveForm().get_Sheet().SetColumnWidth((_state.VarHandles(col) - 1), _columnWidths(col))
-            AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSheet().SetColumnWidth((_state.VarHandles(col) - 1), _columnWidths(col))
+            AppHost.ActiveDataFactory.GetActiveForm().Sheet.SetColumnWidth((_state.VarHandles(col) - 1), _columnWidths(col))
+            AppHost.ActiveDataFactory.GetActiveForm().PreviewSheet.SetColumnWidth((_state.VarHandles(col) - 1), _columnWidths(col))
             If AppHost.ActiveDataFactory.GetActiveForm().DescStatShowingFlag = True Then AppHost.ActiveDataFactory.GetActiveForm().GetSheetView().SetColumnWidth((_state.VarHandles(col) - 1), _columnWidths(col))
          Next
          AppHost.ActiveDataFactory.GetActiveForm()._dataProcessor = AppEnums.DataProcessor.Read
          AppHost.ActiveDataFactory.GetActiveForm()._autoRecalcFlag = False
 
-         Dim fS As Boolean = AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSpread().Focus()
+         Dim fS As Boolean = AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.Focus()
          Return True
       End Function
       Public Overrides Function ToString() As String

@@ -75,7 +75,7 @@ Partial Module InputParser
                     ' The entry goes in just before the last undo entry, not at the end, so the
                     ' list must already hold at least one entry; with an empty list the index
                     ' would be -1.
-                    AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSpread().UndoManager.UndoList.Insert(AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSpread().UndoManager.UndoList.Count - 1, UndoEdit)
+                    AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.UndoManager.UndoList.Insert(AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.UndoManager.UndoList.Count - 1, UndoEdit)
 
                 End If
 
@@ -222,13 +222,13 @@ Partial Module InputParser
                         If Not Deselect_Flag Then
 
                             Dim Grd As ZENDEZO.GrdFrm = AppHost.ActiveDataFactory.GetActiveForm()
-                            Dim View As FarPoint.Win.Spread.SheetView = Grd.get_Sheet()
+                            Dim View As FarPoint.Win.Spread.SheetView = Grd.Sheet
 
                             ' The column argument is zero-based, hence Index - 1. The cleared
                             ' block starts at row End_Ent_Cnt and spans Rep_Num - End_Ent_Cnt + 1
                             ' rows, so End_Ent_Cnt 10 and Rep_Num 14 clear 5 rows.
                             ProcDataHelpers.ClearSheetRange(View, End_Ent_Cnt, ._columnSelection.Rows(Fld_Num).Index - 1, Rep_Num - End_Ent_Cnt + 1, 1, True)
-                            Grd.set_Sheet(View)
+                            Grd.Sheet = View
 
                         Else
 
@@ -352,7 +352,7 @@ Partial Module InputParser
                         End If
 
                         BRRow.ExecuteCommand(._columnSelection.Rows(Fld_Num).Index, VarInfo.Transform, Beg_Rep_Num, End_Rep_Num, Prv_Val, False, False)
-                        AppHost.ActiveDataFactory.GetActiveForm().get_PreviewSpread().ResumeLayout()
+                        AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.ResumeLayout()
                         SetItemSelected(False, ._columnSelection.Rows(Fld_Num), True)
 
                     End If
