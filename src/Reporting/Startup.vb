@@ -67,13 +67,13 @@ Namespace Reporting
             ImageFactory.InitializeRegistry()
 
             With GlobalSettings.CurrentProjectInfo
-                .OwnerName = InputDialog.ReadEntry(3, StringTable.ReadString(1427327), StringTable.ReadString(1427342), StringTable.ReadString(526539))
+                .OwnerName = ImageFactory.ReadEntry(3, StringTable.ReadString(1427327), StringTable.ReadString(1427342), StringTable.ReadString(526539))
             End With
             With GlobalSettings.CurrentProjectInfo
-                .ExpiryDate = InputDialog.ReadEntry(3, StringTable.ReadString(1427327), StringTable.ReadString(1427371), StringTable.ReadString(526539))
+                .ExpiryDate = ImageFactory.ReadEntry(3, StringTable.ReadString(1427327), StringTable.ReadString(1427371), StringTable.ReadString(526539))
             End With
             With GlobalSettings.CurrentProjectInfo
-                .IssueDate = InputDialog.ReadEntry(3, StringTable.ReadString(1427327), StringTable.ReadString(1427388), StringTable.ReadString(526539))
+                .IssueDate = ImageFactory.ReadEntry(3, StringTable.ReadString(1427327), StringTable.ReadString(1427388), StringTable.ReadString(526539))
             End With
 
             RangeSolver.ShowWaitCursor()
@@ -84,7 +84,7 @@ Namespace Reporting
             ' and startup continues. The folder paths below then start from the string-table
             ' suffix alone.
             If specialFolder = "" Then
-                specialFolder = InputDialog.ReadEntry(4, "", StringTable.ReadString(1427411), "")
+                specialFolder = ImageFactory.ReadEntry(4, "", StringTable.ReadString(1427411), "")
                 If specialFolder = "" Then
                     Dim result As MsgBoxResult = MsgBox(StringTable.ReadString(523414), MsgBoxStyle.OkOnly, Nothing)
                 End If
