@@ -20,26 +20,26 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 
         With CType(sender, System.Windows.Forms.ComboBox)
             Select Case .Name
-                Case CType(GetCombo01(), Control).Name
-                    _scatterPlot.YErrBar.Direction = CType(GetCombo01(), ComboBox).SelectedIndex
-                Case CType(GetCombo9(), Control).Name
-                    _scatterPlot.XErrBar.Direction = CType(GetCombo9(), ComboBox).SelectedIndex
-                Case CType(GetCombo08(), Control).Name
-                    _scatterPlot.YErrBar.CenterType = CType(GetCombo08(), ComboBox).SelectedIndex
+                Case CType(Combo01, Control).Name
+                    _scatterPlot.YErrBar.Direction = CType(Combo01, ComboBox).SelectedIndex
+                Case CType(Combo9, Control).Name
+                    _scatterPlot.XErrBar.Direction = CType(Combo9, ComboBox).SelectedIndex
+                Case CType(Combo08, Control).Name
+                    _scatterPlot.YErrBar.CenterType = CType(Combo08, ComboBox).SelectedIndex
                     ' A non-zero _loadingFlag means the form is being filled from stored settings.
                     ' The layout is rebuilt only for changes the user makes.
                     If _loadingFlag = 0 Then
                         ApplyErrorBarLayout(0)
                     End If
-                Case CType(GetCombo09(), Control).Name
-                    _scatterPlot.XErrBar.CenterType = CType(GetCombo09(), ComboBox).SelectedIndex
+                Case CType(Combo09, Control).Name
+                    _scatterPlot.XErrBar.CenterType = CType(Combo09, ComboBox).SelectedIndex
                     If _loadingFlag = 0 Then
                         ApplyErrorBarLayout(1)
                     End If
-                Case CType(GetCombo10(), Control).Name
-                    _scatterPlot.YErrBar.RawDataLoc = CType(GetCombo10(), ComboBox).SelectedIndex
+                Case CType(Combo10, Control).Name
+                    _scatterPlot.YErrBar.RawDataLoc = CType(Combo10, ComboBox).SelectedIndex
                     ' One combo sets the raw data location for both the Y and X error bars.
-                    _scatterPlot.XErrBar.RawDataLoc = CType(GetCombo10(), ComboBox).SelectedIndex
+                    _scatterPlot.XErrBar.RawDataLoc = CType(Combo10, ComboBox).SelectedIndex
                 Case CType(GetCombo06(), Control).Name
                     _scatterPlot.YErrBar.ErrorBarType = CType(GetCombo06(), ComboBox).SelectedIndex
                     If _scatterPlot.YErrBar.CenterType = 0 Then
@@ -87,67 +87,67 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                     If _loadingFlag = 0 Then
                         ApplyErrorBarLayout(1)
                     End If
-                Case CType(GetCombo2(), Control).Name
-                    _scatterPlot.ConnFill.FillDirection = CType(GetCombo2(), ComboBox).SelectedIndex
-                Case CType(GetCombo4(), Control).Name
-                    _scatterPlot.RegFill.FillDirection = CType(GetCombo4(), ComboBox).SelectedIndex
-                Case CType(GetCombo1(), Control).Name
-                    _scatterPlot.LoessFill.FillDirection = CType(GetCombo1(), ComboBox).SelectedIndex
-                Case CType(GetCombo5(), Control).Name
-                    _scatterPlot.MedSmoothFill.FillDirection = CType(GetCombo5(), ComboBox).SelectedIndex
-                Case CType(GetCombo3(), Control).Name
-                    _scatterPlot.PolyFill.FillDirection = CType(GetCombo3(), ComboBox).SelectedIndex
-                Case CType(GetCombo7(), Control).Name
-                    _scatterPlot.Line45FillDirection = CType(GetCombo7(), ComboBox).SelectedIndex
-                Case CType(GetCombo6(), Control).Name
-                    _scatterPlot.SplineFill.FillDirection = CType(GetCombo6(), ComboBox).SelectedIndex
-                Case CType(GetComboBox222(), Control).Name
-                    _scatterPlot.ConnLine.Option1 = CType(GetComboBox222(), ComboBox).SelectedIndex
-                Case CType(GetComboBox52(), Control).Name
-                    _scatterPlot.Legend.VLabColorSource = CType(GetComboBox52(), ComboBox).SelectedIndex
-                Case CType(GetComboBoxNcSlot2(), Control).Name
-                    _scatterPlot.Legend.VLabWidthSource = CType(GetComboBoxNcSlot2(), ComboBox).SelectedIndex
+                Case CType(Combo2, Control).Name
+                    _scatterPlot.ConnFill.FillDirection = CType(Combo2, ComboBox).SelectedIndex
+                Case CType(Combo4, Control).Name
+                    _scatterPlot.RegFill.FillDirection = CType(Combo4, ComboBox).SelectedIndex
+                Case CType(Combo1, Control).Name
+                    _scatterPlot.LoessFill.FillDirection = CType(Combo1, ComboBox).SelectedIndex
+                Case CType(Combo5, Control).Name
+                    _scatterPlot.MedSmoothFill.FillDirection = CType(Combo5, ComboBox).SelectedIndex
+                Case CType(Combo3, Control).Name
+                    _scatterPlot.PolyFill.FillDirection = CType(Combo3, ComboBox).SelectedIndex
+                Case CType(Combo7, Control).Name
+                    _scatterPlot.Line45FillDirection = CType(Combo7, ComboBox).SelectedIndex
+                Case CType(Combo6, Control).Name
+                    _scatterPlot.SplineFill.FillDirection = CType(Combo6, ComboBox).SelectedIndex
+                Case CType(ComboBox222, Control).Name
+                    _scatterPlot.ConnLine.Option1 = CType(ComboBox222, ComboBox).SelectedIndex
+                Case CType(ComboBox52, Control).Name
+                    _scatterPlot.Legend.VLabColorSource = CType(ComboBox52, ComboBox).SelectedIndex
+                Case CType(ComboBoxNcSlot2, Control).Name
+                    _scatterPlot.Legend.VLabWidthSource = CType(ComboBoxNcSlot2, ComboBox).SelectedIndex
                     ' A width source of 0 disables this panel, and any other value enables it.
                     If _scatterPlot.Legend.VLabWidthSource = 0 Then
-                        CType(GetPanelNcSlot9(), Control).Enabled = False
+                        CType(PanelNcSlot9, Control).Enabled = False
                     Else
-                        CType(GetPanelNcSlot9(), Control).Enabled = True
+                        CType(PanelNcSlot9, Control).Enabled = True
                     End If
-                Case CType(GetComboBoxNcSlot1(), Control).Name
-                    _scatterPlot.Legend.SLabColorSource = CType(GetComboBoxNcSlot1(), ComboBox).SelectedIndex
-                Case CType(GetScaleComboBox(), Control).Name
-                    _scatterPlot.Legend.ActiveOnlyIfMultiGroups = CType(GetScaleComboBox(), ComboBox).SelectedIndex
-                Case CType(GetComboBoxControl94(), Control).Name
+                Case CType(ComboBoxNcSlot1, Control).Name
+                    _scatterPlot.Legend.SLabColorSource = CType(ComboBoxNcSlot1, ComboBox).SelectedIndex
+                Case CType(ScaleComboBox, Control).Name
+                    _scatterPlot.Legend.ActiveOnlyIfMultiGroups = CType(ScaleComboBox, ComboBox).SelectedIndex
+                Case CType(ComboBoxControl94, Control).Name
                     ' The group table is read one past the list index, so list row 0 maps to
                     ' _groupIndexes(1). With no row selected, the index is -1 and element 0 is
                     ' read.
-                    Dim LGrpNo As Integer = _groupIndexes(get_CheckedList1().SelectedIndex + 1)
+                    Dim LGrpNo As Integer = _groupIndexes(CheckedList1.SelectedIndex + 1)
                     With _scatterPlot.Legend.TLab(LGrpNo)
-                        .ShowSymbols = CType(GetComboBoxControl94(), ComboBox).SelectedIndex
+                        .ShowSymbols = CType(ComboBoxControl94, ComboBox).SelectedIndex
                     End With
-                Case CType(GetComboBoxControl100(), Control).Name
-                    Dim LGrpNo As Integer = _groupIndexes(get_CheckedList1().SelectedIndex + 1)
+                Case CType(ComboBoxControl100, Control).Name
+                    Dim LGrpNo As Integer = _groupIndexes(CheckedList1.SelectedIndex + 1)
                     With _scatterPlot.Legend.TLab(LGrpNo)
-                        .LabelOrder = CType(GetComboBoxControl100(), ComboBox).SelectedIndex
+                        .LabelOrder = CType(ComboBoxControl100, ComboBox).SelectedIndex
                     End With
-                Case CType(get_ComboBox1(), Control).Name
-                    _scatterPlot.Legend.EntryDirection = CType(get_ComboBox1(), ComboBox).SelectedIndex
-                Case CType(GetComboBoxControl106(), Control).Name
-                    _scatterPlot.Legend.NumColumns = CType(GetComboBoxControl106(), ComboBox).SelectedIndex
-                Case CType(GetComboBox32(), Control).Name
-                    _scatterPlot.Legend.TLabColorSource = CType(GetComboBox32(), ComboBox).SelectedIndex
-                Case CType(GetComboBox2(), Control).Name
-                    _scatterPlot.Legend.TLabWidthSource = CType(GetComboBox2(), ComboBox).SelectedIndex
+                Case CType(ComboBox1, Control).Name
+                    _scatterPlot.Legend.EntryDirection = CType(ComboBox1, ComboBox).SelectedIndex
+                Case CType(ComboBoxControl106, Control).Name
+                    _scatterPlot.Legend.NumColumns = CType(ComboBoxControl106, ComboBox).SelectedIndex
+                Case CType(ComboBox32, Control).Name
+                    _scatterPlot.Legend.TLabColorSource = CType(ComboBox32, ComboBox).SelectedIndex
+                Case CType(ComboBox2, Control).Name
+                    _scatterPlot.Legend.TLabWidthSource = CType(ComboBox2, ComboBox).SelectedIndex
                     If _scatterPlot.Legend.TLabWidthSource = 0 Then
-                        CType(GetPanel62(), Control).Enabled = False
+                        CType(Panel62, Control).Enabled = False
                     Else
-                        CType(GetPanel62(), Control).Enabled = True
+                        CType(Panel62, Control).Enabled = True
                     End If
-                Case CType(GetComboBox1(), Control).Name
-                    _scatterPlot.Legend.GLabColorSource = CType(GetComboBox1(), ComboBox).SelectedIndex
-                Case CType(GetComboBoxControl48(), Control).Name
-                    _scatterPlot.Legend.GLabUseActualSymSize = CType(GetComboBoxControl48(), ComboBox).SelectedIndex
-                Case CType(GetComboBoxControl52(), Control).Name
+                Case CType(ComboBox1, Control).Name
+                    _scatterPlot.Legend.GLabColorSource = CType(ComboBox1, ComboBox).SelectedIndex
+                Case CType(ComboBoxControl48, Control).Name
+                    _scatterPlot.Legend.GLabUseActualSymSize = CType(ComboBoxControl48, ComboBox).SelectedIndex
+                Case CType(ComboBoxControl52, Control).Name
                     ' Input type 4 stores the index as is. Any other type remaps the list order,
                     ' so index 1 stores 3 and index 6 stores 2. An index outside 0 to 6 leaves the
                     ' stored value unchanged.
@@ -172,40 +172,40 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                                     _scatterPlot.Legend.GLabSymDisplayType = 2
                             End Select
                     End Select
-                Case CType(GetComboBoxControl80(), Control).Name
-                    _scatterPlot.Legend.SLabUseActualSymSize = CType(GetComboBoxControl80(), ComboBox).SelectedIndex
-                Case CType(GetComboBoxControl76(), Control).Name
-                    _scatterPlot.Legend.SLabDisplayAsSquares = CType(GetComboBoxControl76(), ComboBox).SelectedIndex
-                Case CType(GetComboBoxControl44(), Control).Name
-                    _scatterPlot.Legend.VertSpacingType = CType(GetComboBoxControl44(), ComboBox).SelectedIndex
-                Case CType(GetComboBox02(), Control).Name
+                Case CType(ComboBoxControl80, Control).Name
+                    _scatterPlot.Legend.SLabUseActualSymSize = CType(ComboBoxControl80, ComboBox).SelectedIndex
+                Case CType(ComboBoxControl76, Control).Name
+                    _scatterPlot.Legend.SLabDisplayAsSquares = CType(ComboBoxControl76, ComboBox).SelectedIndex
+                Case CType(ComboBoxControl44, Control).Name
+                    _scatterPlot.Legend.VertSpacingType = CType(ComboBoxControl44, ComboBox).SelectedIndex
+                Case CType(ComboBox02, Control).Name
                     With _scatterPlot.Axis(2)
-                        .LogBaseId = CType(GetComboBox02(), ComboBox).SelectedIndex
+                        .LogBaseId = CType(ComboBox02, ComboBox).SelectedIndex
                     End With
                     ' Axes 2 and 3 always share log base and format, as do axes 0 and 1 below.
                     ' Only the first axis of each pair is read from the combo.
                     _scatterPlot.Axis(3).LogBaseId = _scatterPlot.Axis(2).LogBaseId
-                Case CType(GetComboBox03(), Control).Name
+                Case CType(ComboBox03, Control).Name
                     With _scatterPlot.Axis(2)
-                        .LogFormat = CType(GetComboBox03(), ComboBox).SelectedIndex
+                        .LogFormat = CType(ComboBox03, ComboBox).SelectedIndex
                     End With
                     _scatterPlot.Axis(3).LogFormat = _scatterPlot.Axis(2).LogFormat
-                Case CType(GetComboBox01(), Control).Name
+                Case CType(ComboBox01, Control).Name
                     ApplyAxisScale(0)
-                Case CType(GetComboBox3(), Control).Name
+                Case CType(ComboBox3, Control).Name
                     With _scatterPlot.Axis(0)
-                        .LogBaseId = CType(GetComboBox3(), ComboBox).SelectedIndex
+                        .LogBaseId = CType(ComboBox3, ComboBox).SelectedIndex
                     End With
                     _scatterPlot.Axis(1).LogBaseId = _scatterPlot.Axis(0).LogBaseId
-                Case CType(GetComboBox42(), Control).Name
+                Case CType(ComboBox42, Control).Name
                     With _scatterPlot.Axis(0)
-                        .LogFormat = CType(GetComboBox42(), ComboBox).SelectedIndex
+                        .LogFormat = CType(ComboBox42, ComboBox).SelectedIndex
                     End With
                     _scatterPlot.Axis(1).LogFormat = _scatterPlot.Axis(0).LogFormat
-                Case CType(GetComboBox22(), Control).Name
+                Case CType(ComboBox22, Control).Name
                     ApplyAxisScale(1)
-                Case CType(GetCombo8(), Control).Name
-                    _scatterPlot.DataLabelPosition = CType(GetCombo8(), ComboBox).SelectedIndex
+                Case CType(Combo8, Control).Name
+                    _scatterPlot.DataLabelPosition = CType(Combo8, ComboBox).SelectedIndex
             End Select
             ' Rendering starts after every change that gets past the _isLoaded check, including
             ' the ones made while _loadingFlag is set.

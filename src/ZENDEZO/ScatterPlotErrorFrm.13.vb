@@ -117,16 +117,16 @@ Partial Public Class ScatterPlotErrorFrm
                 .Show = 1
                 GetPanel17.Enabled = True
             End If
-            If .CustomFont = 0 Then GetCheckBox22.Checked = False Else GetCheckBox22.Checked = True
+            If .CustomFont = 0 Then CheckBox22.Checked = False Else CheckBox22.Checked = True
             If .CustomLabel = 0 Then CheckBox1.Checked = False Else CheckBox1.Checked = True
-            If .CustomLayout = 0 Then GetCheckBox32.Checked = False Else GetCheckBox32.Checked = True
+            If .CustomLayout = 0 Then CheckBox32.Checked = False Else CheckBox32.Checked = True
             If .CustomTitle = 0 Then CheckBox9.Checked = False Else CheckBox9.Checked = True
-            If .CustomSize = 0 Then GetCheckBoxControl56.Checked = False Else GetCheckBoxControl56.Checked = True
+            If .CustomSize = 0 Then CheckBoxControl56.Checked = False Else CheckBoxControl56.Checked = True
             If .NewColumn = 0 Then LegendGroupColumnCheckBox.Checked = False Else LegendGroupColumnCheckBox.Checked = True
             If .ShowVertSpace = 0 Then CheckBox5.Checked = False Else CheckBox5.Checked = True
             TextBox10.Text = .TxT.Text
             LegendGroupTitleTextBox.Text = .Title.Text
-            GetSpinBoxThree.Value = CType(.SymbolSize, Decimal)
+            SpinBoxThree.Value = CType(.SymbolSize, Decimal)
             SpinBox1.Value = CType(.VerticalSpace, Decimal)
         End With
     End Sub
@@ -225,21 +225,21 @@ Partial Public Class ScatterPlotErrorFrm
                         Panel7.Enabled = True
                     End If
                 End If
-                If .ShowByGroups = 0 Then GetCheckBoxNcSlot7.Checked = False Else GetCheckBoxNcSlot7.Checked = True
-                If .CustomFont = 0 Then GetCheckBox5.Checked = False Else GetCheckBox5.Checked = True
-                If .CustomLayout = 0 Then GetCheckBox4.Checked = False Else GetCheckBox4.Checked = True
+                If .ShowByGroups = 0 Then CheckBoxNcSlot7.Checked = False Else CheckBoxNcSlot7.Checked = True
+                If .CustomFont = 0 Then CheckBox5.Checked = False Else CheckBox5.Checked = True
+                If .CustomLayout = 0 Then CheckBox4.Checked = False Else CheckBox4.Checked = True
                 If .CustomTitle = 0 Then CheckBox103.Checked = False Else CheckBox103.Checked = True
-                If .CustomWidth = 0 Then GetCheckBox7.Checked = False Else GetCheckBox7.Checked = True
-                If .CustomLength = 0 Then GetCheckBox6.Checked = False Else GetCheckBox6.Checked = True
-                GetComboBoxControl94.SelectedIndex = .ShowSymbols
-                GetComboBoxControl100.SelectedIndex = .LabelOrder
-                GetTextBoxControl102.Text = .CombiningText
+                If .CustomWidth = 0 Then CheckBox7.Checked = False Else CheckBox7.Checked = True
+                If .CustomLength = 0 Then CheckBox6.Checked = False Else CheckBox6.Checked = True
+                ComboBoxControl94.SelectedIndex = .ShowSymbols
+                ComboBoxControl100.SelectedIndex = .LabelOrder
+                TextBoxControl102.Text = .CombiningText
                 If .NewColumn = 0 Then CheckBox4.Checked = False Else CheckBox4.Checked = True
                 If .ShowVertSpace = 0 Then CheckBox6.Checked = False Else CheckBox6.Checked = True
                 LegendLabelTitleTextBox.Text = .Title.Text
                 GetComboBox4.Text = .TxT.Text
-                GetSpinBox2.Value = CType(.Width, Decimal)
-                GetSpinBox3.Value = CType(.Length, Decimal)
+                SpinBox2.Value = CType(.Width, Decimal)
+                SpinBox3.Value = CType(.Length, Decimal)
                 LegendLabelSpacingSpinBox.Value = CType(.VerticalSpace, Decimal)
                 StartRenderWorker()
             End With
@@ -261,17 +261,17 @@ Partial Public Class ScatterPlotErrorFrm
                 Else
                     GetPanelNcSlot3.Enabled = True
                 End If
-                If .CustomFont = 0 Then GetCheckBoxNcSlot4.Checked = False Else GetCheckBoxNcSlot4.Checked = True
-                If .CustomLayout = 0 Then GetCheckBoxNcSlot3.Checked = False Else GetCheckBoxNcSlot3.Checked = True
+                If .CustomFont = 0 Then CheckBoxNcSlot4.Checked = False Else CheckBoxNcSlot4.Checked = True
+                If .CustomLayout = 0 Then CheckBoxNcSlot3.Checked = False Else CheckBoxNcSlot3.Checked = True
                 If .CustomTitle = 0 Then CheckBox112.Checked = False Else CheckBox112.Checked = True
-                If .CustomWidth = 0 Then GetCheckBoxNcSlot2.Checked = False Else GetCheckBoxNcSlot2.Checked = True
-                If .CustomLength = 0 Then GetCheckBoxNcSlot1.Checked = False Else GetCheckBoxNcSlot1.Checked = True
-                If .NewColumn = 0 Then GetCheckBoxControl60.Checked = False Else GetCheckBoxControl60.Checked = True
+                If .CustomWidth = 0 Then CheckBoxNcSlot2.Checked = False Else CheckBoxNcSlot2.Checked = True
+                If .CustomLength = 0 Then CheckBoxNcSlot1.Checked = False Else CheckBoxNcSlot1.Checked = True
+                If .NewColumn = 0 Then CheckBoxControl60.Checked = False Else CheckBoxControl60.Checked = True
                 If .ShowVertSpace = 0 Then CheckBox7.Checked = False Else CheckBox7.Checked = True
-                GetTextBoxNcSlot1.Text = .TxT.Text
+                TextBoxNcSlot1.Text = .TxT.Text
                 VerticalLabelTitleTextBox.Text = .Title.Text
-                GetSpinBoxNcSlot2.Value = CType(.Width, Decimal)
-                GetSpinBoxNcSlot1.Value = CType(.Length, Decimal)
+                SpinBoxNcSlot2.Value = CType(.Width, Decimal)
+                SpinBoxNcSlot1.Value = CType(.Length, Decimal)
                 VerticalLabelSpacingSpinBox.Value = CType(.VerticalSpace, Decimal)
             End With
         End If

@@ -41,21 +41,21 @@ Partial NotInheritable Class ScatterPlotErrorFrm
 
             If .CustomFont = 0 Then
 
-               Me.GetCheckBoxNcSlot6().Checked = False
+               Me.CheckBoxNcSlot6.Checked = False
 
             Else
 
-               Me.GetCheckBoxNcSlot6().Checked = True
+               Me.CheckBoxNcSlot6.Checked = True
 
             End If
 
             If .CustomLayout = 0 Then
 
-               Me.GetCheckBoxNcSlot5().Checked = False
+               Me.CheckBoxNcSlot5.Checked = False
 
             Else
 
-               Me.GetCheckBoxNcSlot5().Checked = True
+               Me.CheckBoxNcSlot5.Checked = True
 
             End If
 
@@ -71,15 +71,15 @@ Partial NotInheritable Class ScatterPlotErrorFrm
 
             If .CustomSize = 0 Then
 
-               Me.GetCheckBoxControl74().Checked = False
+               Me.CheckBoxControl74.Checked = False
 
             Else
 
-               Me.GetCheckBoxControl74().Checked = True
+               Me.CheckBoxControl74.Checked = True
 
             End If
 
-            GetTextBoxNcSlot2().Text = .TxT.Text
+            TextBoxNcSlot2.Text = .TxT.Text
             TextBox01.Text = .Title.Text
 
             If .SymbolSize > 0 Then
@@ -98,11 +98,11 @@ Partial NotInheritable Class ScatterPlotErrorFrm
 
             If .NewColumn = 0 Then
 
-               Me.GetCheckBoxControl62().Checked = False
+               Me.CheckBoxControl62.Checked = False
 
             Else
 
-               Me.GetCheckBoxControl62().Checked = True
+               Me.CheckBoxControl62.Checked = True
 
             End If
 

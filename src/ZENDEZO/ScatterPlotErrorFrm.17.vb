@@ -112,25 +112,25 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 
 			' The Integer flags act as Booleans here, so any non-zero value enables the button.
 			If _axisXMajorActive Then
-				GetButton03().Enabled = True
+				Button03.Enabled = True
 			Else
-				GetButton03().Enabled = False
+				Button03.Enabled = False
 			End If
 			If _axisYMajorActive Then
-				GetButton04().Enabled = True
+				Button04.Enabled = True
 			Else
-				GetButton04().Enabled = False
+				Button04.Enabled = False
 			End If
 
 			If _axisXMinorActive Then
-				GetButton07().Enabled = True
+				Button07.Enabled = True
 			Else
-				GetButton07().Enabled = False
+				Button07.Enabled = False
 			End If
 			If _axisYMinorActive Then
-				GetButton111().Enabled = True
+				Button111.Enabled = True
 			Else
-				GetButton111().Enabled = False
+				Button111.Enabled = False
 			End If
 
 		End With

@@ -16,31 +16,31 @@ Namespace ZENDEZO
 
             ' A second attach would make OnLegendPositionChecked run twice for each change.
             If Not _isLoaded Then
-                AddHandler GetRadioButtonThirteen().CheckedChanged, AddressOf OnLegendPositionChecked
-                AddHandler GetRadioButtonTwelve().CheckedChanged, AddressOf OnLegendPositionChecked
-                AddHandler GetRadioButtonEleven().CheckedChanged, AddressOf OnLegendPositionChecked
-                AddHandler GetRadioButtonFour().CheckedChanged, AddressOf OnLegendPositionChecked
-                AddHandler GetRadioButtonOne().CheckedChanged, AddressOf OnLegendPositionChecked
-                AddHandler GetRadioButtonTwentyOne().CheckedChanged, AddressOf OnLegendPositionChecked
-                AddHandler GetRadioButtonTwenty().CheckedChanged, AddressOf OnLegendPositionChecked
-                AddHandler GetRadioButtonSeven().CheckedChanged, AddressOf OnLegendPositionChecked
-                AddHandler GetRadioButtonThree().CheckedChanged, AddressOf OnLegendPositionChecked
-                AddHandler GetRadioButtonNineteen().CheckedChanged, AddressOf OnLegendPositionChecked
-                AddHandler GetRadioButtonEighteen().CheckedChanged, AddressOf OnLegendPositionChecked
-                AddHandler GetRadioButtonSeventeen().CheckedChanged, AddressOf OnLegendPositionChecked
-                AddHandler GetRadioButtonSix().CheckedChanged, AddressOf OnLegendPositionChecked
-                AddHandler GetRadioButtonTwo().CheckedChanged, AddressOf OnLegendPositionChecked
-                AddHandler GetRadioButtonSixteen().CheckedChanged, AddressOf OnLegendPositionChecked
-                AddHandler GetRadioButtonFifteen().CheckedChanged, AddressOf OnLegendPositionChecked
-                AddHandler GetRadioButtonFourteen().CheckedChanged, AddressOf OnLegendPositionChecked
-                AddHandler GetRadioButtonFive().CheckedChanged, AddressOf OnLegendPositionChecked
-                AddHandler GetRadioButtonTen().CheckedChanged, AddressOf OnLegendPositionChecked
-                AddHandler GetRadioButtonNine().CheckedChanged, AddressOf OnLegendPositionChecked
-                AddHandler GetRadioButtonEight().CheckedChanged, AddressOf OnLegendPositionChecked
-                AddHandler GetRadioButtonNcSlot4().CheckedChanged, AddressOf OnLegendPositionChecked
-                AddHandler GetRadioButtonNcSlot3().CheckedChanged, AddressOf OnLegendPositionChecked
-                AddHandler GetRadioButtonNcSlot2().CheckedChanged, AddressOf OnLegendPositionChecked
-                AddHandler GetRadioButtonNcSlot1().CheckedChanged, AddressOf OnLegendPositionChecked
+                AddHandler RadioButtonThirteen.CheckedChanged, AddressOf OnLegendPositionChecked
+                AddHandler RadioButtonTwelve.CheckedChanged, AddressOf OnLegendPositionChecked
+                AddHandler RadioButtonEleven.CheckedChanged, AddressOf OnLegendPositionChecked
+                AddHandler RadioButtonFour.CheckedChanged, AddressOf OnLegendPositionChecked
+                AddHandler RadioButtonOne.CheckedChanged, AddressOf OnLegendPositionChecked
+                AddHandler RadioButtonTwentyOne.CheckedChanged, AddressOf OnLegendPositionChecked
+                AddHandler RadioButtonTwenty.CheckedChanged, AddressOf OnLegendPositionChecked
+                AddHandler RadioButtonSeven.CheckedChanged, AddressOf OnLegendPositionChecked
+                AddHandler RadioButtonThree.CheckedChanged, AddressOf OnLegendPositionChecked
+                AddHandler RadioButtonNineteen.CheckedChanged, AddressOf OnLegendPositionChecked
+                AddHandler RadioButtonEighteen.CheckedChanged, AddressOf OnLegendPositionChecked
+                AddHandler RadioButtonSeventeen.CheckedChanged, AddressOf OnLegendPositionChecked
+                AddHandler RadioButtonSix.CheckedChanged, AddressOf OnLegendPositionChecked
+                AddHandler RadioButtonTwo.CheckedChanged, AddressOf OnLegendPositionChecked
+                AddHandler RadioButtonSixteen.CheckedChanged, AddressOf OnLegendPositionChecked
+                AddHandler RadioButtonFifteen.CheckedChanged, AddressOf OnLegendPositionChecked
+                AddHandler RadioButtonFourteen.CheckedChanged, AddressOf OnLegendPositionChecked
+                AddHandler RadioButtonFive.CheckedChanged, AddressOf OnLegendPositionChecked
+                AddHandler RadioButtonTen.CheckedChanged, AddressOf OnLegendPositionChecked
+                AddHandler RadioButtonNine.CheckedChanged, AddressOf OnLegendPositionChecked
+                AddHandler RadioButtonEight.CheckedChanged, AddressOf OnLegendPositionChecked
+                AddHandler RadioButtonNcSlot4.CheckedChanged, AddressOf OnLegendPositionChecked
+                AddHandler RadioButtonNcSlot3.CheckedChanged, AddressOf OnLegendPositionChecked
+                AddHandler RadioButtonNcSlot2.CheckedChanged, AddressOf OnLegendPositionChecked
+                AddHandler RadioButtonNcSlot1.CheckedChanged, AddressOf OnLegendPositionChecked
             End If
 
             ' The handlers are attached before the saved position is checked, so
@@ -55,37 +55,37 @@ Namespace ZENDEZO
                     ' button as it was.
                     Select Case .Legend.Position
                         Case 0
-                            GetRadioButtonThirteen().Checked = True
+                            RadioButtonThirteen.Checked = True
                         Case 1
-                            GetRadioButtonTwelve().Checked = True
+                            RadioButtonTwelve.Checked = True
                         Case 2
-                            GetRadioButtonEleven().Checked = True
+                            RadioButtonEleven.Checked = True
                         Case 3
-                            GetRadioButtonTen().Checked = True
+                            RadioButtonTen.Checked = True
                         Case 4
-                            GetRadioButtonNine().Checked = True
+                            RadioButtonNine.Checked = True
                         Case 5
-                            GetRadioButtonEight().Checked = True
+                            RadioButtonEight.Checked = True
                         Case 6
-                            GetRadioButtonFour().Checked = True
+                            RadioButtonFour.Checked = True
                         Case 7
-                            GetRadioButtonThree().Checked = True
+                            RadioButtonThree.Checked = True
                         Case 8
-                            GetRadioButtonTwo().Checked = True
+                            RadioButtonTwo.Checked = True
                         Case 9
-                            GetRadioButtonSeven().Checked = True
+                            RadioButtonSeven.Checked = True
                         Case 10
-                            GetRadioButtonSix().Checked = True
+                            RadioButtonSix.Checked = True
                         Case 11
-                            GetRadioButtonFive().Checked = True
+                            RadioButtonFive.Checked = True
                         Case 13
-                            GetRadioButtonNcSlot4().Checked = True
+                            RadioButtonNcSlot4.Checked = True
                         Case 14
-                            GetRadioButtonNcSlot3().Checked = True
+                            RadioButtonNcSlot3.Checked = True
                         Case 15
-                            GetRadioButtonNcSlot2().Checked = True
+                            RadioButtonNcSlot2.Checked = True
                         Case 16
-                            GetRadioButtonNcSlot1().Checked = True
+                            RadioButtonNcSlot1.Checked = True
                     End Select
 
                 ' Inside positions use a different button for the same Position number; an Inside
@@ -94,23 +94,23 @@ Namespace ZENDEZO
 
                     Select Case .Legend.Position
                         Case 0
-                            GetRadioButtonOne().Checked = True
+                            RadioButtonOne.Checked = True
                         Case 1
-                            GetRadioButtonTwentyOne().Checked = True
+                            RadioButtonTwentyOne.Checked = True
                         Case 2
-                            GetRadioButtonTwenty().Checked = True
+                            RadioButtonTwenty.Checked = True
                         Case 3
-                            GetRadioButtonSixteen().Checked = True
+                            RadioButtonSixteen.Checked = True
                         Case 4
-                            GetRadioButtonFifteen().Checked = True
+                            RadioButtonFifteen.Checked = True
                         Case 5
-                            GetRadioButtonFourteen().Checked = True
+                            RadioButtonFourteen.Checked = True
                         Case 7
-                            GetRadioButtonNineteen().Checked = True
+                            RadioButtonNineteen.Checked = True
                         Case 12
-                            GetRadioButtonEighteen().Checked = True
+                            RadioButtonEighteen.Checked = True
                         Case 10
-                            GetRadioButtonSeventeen().Checked = True
+                            RadioButtonSeventeen.Checked = True
                     End Select
 
 
@@ -191,33 +191,33 @@ Namespace ZENDEZO
                         ' Scale is the combo index plus one: index 0 gives 1, index 1 gives 2;
                         ' with no selection it is 0 and no Case below matches, leaving the
                         ' controls unchanged.
-                        .Axis(3).Scale = GetComboBox01().SelectedIndex() + 1
-                        .Axis(2).Scale = GetComboBox01().SelectedIndex() + 1
+                        .Axis(3).Scale = ComboBox01.SelectedIndex() + 1
+                        .Axis(2).Scale = ComboBox01.SelectedIndex() + 1
 
                         Select Case .Axis(2).Scale
                             Case 1
-                                GetPanel062().Enabled = False
-                                GetExportButton2().Enabled = True
-                                GetPrintButton().Enabled = True
+                                Panel062.Enabled = False
+                                ExportButton2.Enabled = True
+                                PrintButton.Enabled = True
                             Case 2
-                                GetPanel062().Enabled = True
-                                GetExportButton2().Enabled = False
-                                GetPrintButton().Enabled = False
+                                Panel062.Enabled = True
+                                ExportButton2.Enabled = False
+                                PrintButton.Enabled = False
                         End Select
 
                     Case 1
-                        .Axis(0).Scale = GetComboBox22().SelectedIndex() + 1
-                        .Axis(1).Scale = GetComboBox22().SelectedIndex() + 1
+                        .Axis(0).Scale = ComboBox22.SelectedIndex() + 1
+                        .Axis(1).Scale = ComboBox22.SelectedIndex() + 1
 
                         Select Case .Axis(1).Scale
                             Case 1
-                                GetPanel33().Enabled = False
-                                GetRefreshButton().Enabled = True
-                                GetResetButton().Enabled = True
+                                Panel33.Enabled = False
+                                RefreshButton.Enabled = True
+                                ResetButton.Enabled = True
                             Case 2
-                                GetPanel33().Enabled = True
-                                GetRefreshButton().Enabled = False
-                                GetResetButton().Enabled = False
+                                Panel33.Enabled = True
+                                RefreshButton.Enabled = False
+                                ResetButton.Enabled = False
                         End Select
                 End Select
 
@@ -291,7 +291,7 @@ Namespace ZENDEZO
             cTemp(51) = StringTable.ReadString(114366)
 
             'fill the box
-            GetListBox2().Items.Clear()
+            ListBox2.Items.Clear()
 
             With _scatterPlot
                 'if points and other tthings have been added, add to list
@@ -310,16 +310,16 @@ Namespace ZENDEZO
 
             For lItem = 0 To _scatterPlot.NumPaintListBoxOrder
                 ' Each PaintListBoxOrder value must lie in 0 to 51 to index cTemp.
-                lItem2 = GetListBox2().Items.Add(cTemp(_scatterPlot.PaintListBoxOrder(lItem)))
+                lItem2 = ListBox2.Items.Add(cTemp(_scatterPlot.PaintListBoxOrder(lItem)))
             Next lItem
             ' nOrder must be -1 or a valid list index, otherwise setting SelectedIndex throws.
-            GetListBox2().SelectedIndex = nOrder
+            ListBox2.SelectedIndex = nOrder
         End Sub
 
         Private Sub FillLegendEntryList(ByVal nOrder As Integer)
             Dim lItem As Integer
 
-            GetListBox1().Items.Clear()
+            ListBox1.Items.Clear()
 
             ' Sized NumEntryOrder + 1; the four fixed assignments below need NumEntryOrder to be
             ' at least 3.
@@ -334,33 +334,33 @@ Namespace ZENDEZO
             'fill the box
             For lItem = 0 To _scatterPlot.Legend.NumEntryOrder
                 ' Only names 0 to 3 are filled, so EntryOrder values must lie in that range.
-                GetListBox1().Items.Add(cLegendNames(_scatterPlot.Legend.EntryOrder(lItem)))
+                ListBox1.Items.Add(cLegendNames(_scatterPlot.Legend.EntryOrder(lItem)))
             Next lItem
-            GetListBox1().SelectedIndex = nOrder
+            ListBox1.SelectedIndex = nOrder
         End Sub
 
         Private Sub FillBorderHortList(ByVal nOrder As Integer)
             Dim lItem As Integer
 
             'fill the box
-            GetListBox01().Items.Clear()
+            ListBox01.Items.Clear()
             ' Always lists four entries, so BorderOrderHort needs at least four elements.
             For lItem = 0 To 3
-                GetListBox01().Items.Add(_axisLabels(_scatterPlot.BorderOrderHort(lItem)))
+                ListBox01.Items.Add(_axisLabels(_scatterPlot.BorderOrderHort(lItem)))
             Next lItem
-            GetListBox01().SelectedIndex = nOrder
+            ListBox01.SelectedIndex = nOrder
         End Sub
 
         Private Sub FillBorderVertList(ByVal nOrder As Integer)
             Dim lItem As Integer
 
             'fill the box
-            get_ListBox01().Items.Clear()
+            ListBox01.Items.Clear()
             ' Always lists four entries, so BorderOrderVert needs at least four elements.
             For lItem = 0 To 3
-                get_ListBox01().Items.Add(_axisLabels(_scatterPlot.BorderOrderVert(lItem)))
+                ListBox01.Items.Add(_axisLabels(_scatterPlot.BorderOrderVert(lItem)))
             Next lItem
-            get_ListBox01().SelectedIndex = nOrder
+            ListBox01.SelectedIndex = nOrder
         End Sub
     End Class
 End Namespace

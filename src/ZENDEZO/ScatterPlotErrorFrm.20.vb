@@ -196,9 +196,9 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 
         ' Moves every control from each tab page onto the bottom border panel, so all option boxes
         ' share one container.
-        For Each ActiveBox In GetMainTabControl().TabPages
+        For Each ActiveBox In MainTabControl.TabPages
             For Each Ctrl In ActiveBox.Controls
-                GetBottomBorderPanel().Controls.Add(Ctrl)
+                BottomBorderPanel.Controls.Add(Ctrl)
 
             Next
         Next
@@ -213,7 +213,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
         Next
         ' A simulated left click on the zoom-out button runs the normal selection path, so the
         ' dialog opens with a section already selected.
-        SelectButton(GetZoomOutButton(), New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        SelectButton(ZoomOutButton, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
 
     End Sub
 
@@ -278,7 +278,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 
         ' Only PanelLabelTop controls on the tab pages get headers, and each is indexed by the
         ' number in its name, as with the buttons.
-        For Each ActiveBox In GetMainTabControl().TabPages
+        For Each ActiveBox In MainTabControl.TabPages
             For Each Ctrl In ActiveBox.Controls
                 If TypeOf Ctrl Is PanelLabelTop Then
                     IndexNumber = SeriesModule.ParseIntegerField(Ctrl.Name)

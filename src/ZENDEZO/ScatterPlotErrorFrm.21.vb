@@ -37,7 +37,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 
                 ' Panels are matched to rows by the number parsed from their names. Only the first
                 ' matching panel is enabled and brought to the front.
-                For Each vControl In GetBottomBorderPanel().Controls
+                For Each vControl In BottomBorderPanel.Controls
                     vControlNumber = SeriesModule.ParseIntegerField(vControl.Name)
                     If vSelectedNumber = vControlNumber Then
                         vControl.Enabled = True
@@ -47,7 +47,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                 Next vControl
 
                 'Turn off all the controls except for the selected one
-                For Each vControl In GetBottomBorderPanel().Controls
+                For Each vControl In BottomBorderPanel.Controls
                     ' Every panel whose number differs from the selected row's number is disabled.
                     ' A panel sharing that number is never disabled.
                     vControlNumber = SeriesModule.ParseIntegerField(vControl.Name)
@@ -84,7 +84,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                                     ' within one frame line's height of the current top. For
                                     ' example, with Top 100 and a line height of 4, the bottom
                                     ' must be between 96 and 100.
-                                    If vNextButton.Bottom <= _orangeButton.Top And vNextButton.Bottom >= _orangeButton.Top - GetFrameLine().Height Then
+                                    If vNextButton.Bottom <= _orangeButton.Top And vNextButton.Bottom >= _orangeButton.Top - FrameLine.Height Then
                                         'The next button is right above the current button
                                         SelectButton(vNextButton, New MouseEventArgs(System.Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
                                         ' SelectButton does not move focus, so focus is set after
@@ -101,7 +101,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                         For Each vNextButton In GetContentPanel().Controls
                             If Not vNextButton Is _orangeButton And vNextButton.Visible Then
                                 If TypeOf vNextButton Is RenlevoControls.ButtonOrange Then
-                                    If vNextButton.Top >= _orangeButton.Bottom And vNextButton.Top <= _orangeButton.Bottom + GetFrameLine().Height Then
+                                    If vNextButton.Top >= _orangeButton.Bottom And vNextButton.Top <= _orangeButton.Bottom + FrameLine.Height Then
                                         'The next button is right below the current button
                                         SelectButton(vNextButton, New MouseEventArgs(System.Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
                                         vNextButton.Focus()
@@ -121,7 +121,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
             End If
 
         ElseIf keyData = System.Windows.Forms.Keys.Tab And Button023.Focused AndAlso GlobalSettings.PlotWidth = 0 Then
-            GetCancelButton().Focus()
+            CancelButton.Focus()
             ' Consuming Tab here stops the base handler from also moving focus.
             vHandled = True
         End If
@@ -198,7 +198,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
     Private Sub ClickForwardButton(ByVal sender As Object, ByVal eventArgs As System.EventArgs)
 
         ' Runs the OK button's own Click handler rather than repeating its logic.
-        GetOkButton().PerformClick()
+        OkButton.PerformClick()
 
     End Sub
 

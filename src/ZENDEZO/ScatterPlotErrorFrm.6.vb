@@ -11,23 +11,23 @@ Namespace ZENDEZO
         Cursor.Current = Cursors.WaitCursor
         CheckBox063.Checked = GlobalSettings.ShowLegend
         ChartHelpers.ApplyPictureDisplayMode(GlobalSettings.ShowLegend, PictureBox01, 0)
-        Dim legendPanel As Panel = GetLegendPanel()
-        Dim applyButton As RenlevoControls.ButtonOrange = GetApplyButton()
+        Dim legendPanel As Panel = LegendPanel
+        Dim applyButton As RenlevoControls.ButtonOrange = ApplyButton
         ' The three controls are passed as locals and then written back, so the form keeps
         ' whatever the locals hold after the call.
-        Dim menuItem As ToolStripMenuItem = GetMenuItem1()
+        Dim menuItem As ToolStripMenuItem = MenuItem1
         CurveFitting.AddVideoMenuItems(legendPanel, applyButton, menuItem)
-        SetMenuItem1(menuItem)
-        SetApplyButton(applyButton)
-        SetLegendPanel(legendPanel)
-        GetButton44().Visible = (GlobalSettings.CurrentProjectInfo.LicenseLevel = Licensing.myLicense.Test)
-        If ScatterPlotIn.ScatterParms.ShowNoInt = 0 Then GetCheckBox36().Visible = False
+        MenuItem1 = menuItem
+        ApplyButton = applyButton
+        LegendPanel = legendPanel
+        Button44.Visible = (GlobalSettings.CurrentProjectInfo.LicenseLevel = Licensing.myLicense.Test)
+        If ScatterPlotIn.ScatterParms.ShowNoInt = 0 Then CheckBox36.Visible = False
         If ScatterPlotIn.ScatterParms.ShowAlpha = 0 Then
-            GetLabelNc14().Visible = False
-            GetSpinBox11().Visible = False
-            GetSpinBox12().Visible = False
-            GetSpinBox08().Visible = False
-            GetSpinBox13().Visible = False
+            LabelNC14.Visible = False
+            SpinBox11.Visible = False
+            SpinBox12.Visible = False
+            SpinBox08.Visible = False
+            SpinBox13.Visible = False
         End If
         Select Case ScatterPlotIn.ScatterParms.GraphicsInitType
             Case 1
@@ -81,7 +81,7 @@ Namespace ZENDEZO
 
         ' This mirrors the slot 32 button's visibility, so it must run after the Select sets that
         ' button.
-        GetYAxisLine().Visible = GetButtonOrangeSlot32().Visible
+        YAxisLine.Visible = GetButtonOrangeSlot32().Visible
         _pageTitle = StringTable.ReadString(47414)
         InitializeLabels()
         InitializeControls()
@@ -98,9 +98,9 @@ Namespace ZENDEZO
             _savedSplitterDistance = _splitterDistance
             GetMainSplitter().SplitterDistance = _splitterDistance
 
-            GetSideSplitter().SplitterDistance = ImageFactory.ScaleX(117)
+            SideSplitter.SplitterDistance = ImageFactory.ScaleX(117)
             GetMainSplitter().IsSplitterFixed = False
-            GetSideSplitter().IsSplitterFixed = True
+            SideSplitter.IsSplitterFixed = True
             SplitContainer01.IsSplitterFixed = False
             SplitContainer01.Panel1MinSize = GlobalSettings.DefaultUpdateCheckDays
             SplitContainer01.Panel2MinSize = 0
@@ -142,7 +142,7 @@ Namespace ZENDEZO
     Private Sub OnPanelResize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         Dim mainSplitter As SplitContainer = GetMainSplitter()
         ChartHelpers.SetSplitPanelCollapse(_savedSplitterDistance, mainSplitter)
-        SetMainSplitter(mainSplitter)
+        MainSplitter = mainSplitter
         ChartHelpers.UpdateSplitFixedPanel(SplitContainer01)
     End Sub
     Private Sub OnHelpClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
@@ -158,7 +158,7 @@ Namespace ZENDEZO
             _savedSplitterDistance = GetMainSplitter().SplitterDistance
             Dim mainSplitter As SplitContainer = GetMainSplitter()
             ChartHelpers.SetSplitPanelCollapse(_savedSplitterDistance, mainSplitter)
-            SetMainSplitter(mainSplitter)
+            MainSplitter = mainSplitter
         End If
     End Sub
 End Class

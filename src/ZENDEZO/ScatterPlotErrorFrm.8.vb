@@ -30,7 +30,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 
         ' The sender is matched by control name, so each checked list must keep a unique Name.
         Select Case wString
-            Case get_CheckedList4().Name
+            Case CheckedList4.Name
                 ' List positions are zero-based and the plot settings are indexed from 1, hence
                 ' e.Index + 1. GroupOrder maps that position to the GLab entry it displays.
                 With _scatterPlot.Legend
@@ -45,7 +45,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                 End With
                 StartRenderWorker()
 
-            Case get_CheckedList1().Name
+            Case CheckedList1.Name
                 ' _groupIndexes maps a list position to a TLab index. An index outside 1..NumTLab
                 ' leaves the settings and panels untouched and skips the redraw.
                 TLabel = _groupIndexes(e.Index + 1)
@@ -56,23 +56,23 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                         Case CheckState.Unchecked
                             .TLab(TLabel).Show = 0
                             GetPanel16().Enabled = False
-                            get_Panel7().Enabled = False
+                            Panel7.Enabled = False
                         Case Else
                             .TLab(TLabel).Show = 1
                             ' TLab entry 2 always enables its option panels when ticked. Any other
                             ' entry enables them only when CombineGroups is 0.
                             If TLabel = 2 Then
                                 GetPanel16().Enabled = True
-                                get_Panel7().Enabled = True
+                                Panel7.Enabled = True
                             Else
                                 GetPanel16().Enabled = _scatterPlot.CombineGroups = 0
-                                get_Panel7().Enabled = _scatterPlot.CombineGroups = 0
+                                Panel7.Enabled = _scatterPlot.CombineGroups = 0
                             End If
                     End Select
                 End With
                 StartRenderWorker()
 
-            Case get_CheckedList3().Name
+            Case CheckedList3.Name
                 VLabel = _vLabIndexes(e.Index + 1)
                 If VLabel > _scatterPlot.Legend.NumVLab Then Exit Sub
                 If VLabel < 1 Then Exit Sub
@@ -88,7 +88,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                 End With
                 StartRenderWorker()
 
-            Case get_CheckedList2().Name
+            Case CheckedList2.Name
                 SLabel = _sLabIndexes(e.Index + 1)
                 ' This is the same 1..NumSLab range rule as the other legend lists. When the index
                 ' is out of range, nothing changes and no redraw starts.
@@ -106,7 +106,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                     StartRenderWorker()
                 End If
 
-            Case get_CheckedList5().Name
+            Case CheckedList5.Name
                 LType = e.Index + 1
                 With _scatterPlot.Line(LType)
                     Select Case e.NewValue
@@ -123,7 +123,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                 PopulateLegendLabelList(_scatterPlot.NumLines - 1)
                 StartRenderWorker()
 
-            Case get_CheckedList6().Name
+            Case CheckedList6.Name
                 LType = e.Index + 1
                 With _scatterPlot.ExtraSymbols.Ref(LType)
                     Select Case e.NewValue
@@ -140,7 +140,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                 UpdateLegendSymbols()
                 StartRenderWorker()
 
-            Case get_CheckedList7().Name
+            Case CheckedList7.Name
                 Layer = e.Index + 1
                 With _scatterPlot.Labs.Comments(Layer)
                     Select Case e.NewValue
@@ -179,51 +179,51 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
             Case TextBox4().Name
                 ' These four boxes write the endpoints of the line selected in CheckedList5, not
                 ' of the line that was last ticked.
-                _scatterPlot.Line(get_CheckedList5().SelectedIndex + 1).X1 = TextBox4().Text
+                _scatterPlot.Line(CheckedList5.SelectedIndex + 1).X1 = TextBox4().Text
             Case TextBox2().Name
-                _scatterPlot.Line(get_CheckedList5().SelectedIndex + 1).X2 = TextBox2().Text
+                _scatterPlot.Line(CheckedList5.SelectedIndex + 1).X2 = TextBox2().Text
             Case TextBox3().Name
-                _scatterPlot.Line(get_CheckedList5().SelectedIndex + 1).Y1 = TextBox3().Text
+                _scatterPlot.Line(CheckedList5.SelectedIndex + 1).Y1 = TextBox3().Text
             Case TextBox1().Name
-                _scatterPlot.Line(get_CheckedList5().SelectedIndex + 1).Y2 = TextBox1().Text
+                _scatterPlot.Line(CheckedList5.SelectedIndex + 1).Y2 = TextBox1().Text
             Case TextBox5().Name
-                _scatterPlot.Labs.Comments(get_CheckedList7().SelectedIndex + 1).Text = TextBox5().Text
+                _scatterPlot.Labs.Comments(CheckedList7.SelectedIndex + 1).Text = TextBox5().Text
                 ' The list entry is renamed too, so CheckedList7 shows the new comment text.
-                get_CheckedList7().Items(get_CheckedList7().SelectedIndex) = TextBox5().Text
+                CheckedList7.Items(CheckedList7.SelectedIndex) = TextBox5().Text
             Case TextBox7().Name
                 ' The position is stored under the comment's current LayType, so other layout
                 ' types keep their own coordinates.
-                _scatterPlot.Labs.Comments(get_CheckedList7().SelectedIndex + 1).LocationV(_scatterPlot.Labs.Comments(get_CheckedList7().SelectedIndex + 1).LayType) = TextBox7().Text
+                _scatterPlot.Labs.Comments(CheckedList7.SelectedIndex + 1).LocationV(_scatterPlot.Labs.Comments(CheckedList7.SelectedIndex + 1).LayType) = TextBox7().Text
             Case TextBox6().Name
-                _scatterPlot.Labs.Comments(get_CheckedList7().SelectedIndex + 1).LocationH(_scatterPlot.Labs.Comments(get_CheckedList7().SelectedIndex + 1).LayType) = TextBox6().Text
+                _scatterPlot.Labs.Comments(CheckedList7.SelectedIndex + 1).LocationH(_scatterPlot.Labs.Comments(CheckedList7.SelectedIndex + 1).LayType) = TextBox6().Text
             Case TextBox9().Name
-                nn = get_CheckedList6().SelectedIndex + 1
+                nn = CheckedList6.SelectedIndex + 1
                 _scatterPlot.ExtraSymbols.Ref(nn).LocationX = TextBox9().Text
             Case TextBox8().Name
-                n = get_CheckedList6().SelectedIndex + 1
+                n = CheckedList6.SelectedIndex + 1
                 _scatterPlot.ExtraSymbols.Ref(n).LocationY = TextBox8().Text
             Case TextBox10().Name
-                m = _scatterPlot.Legend.GroupOrder(get_CheckedList4().SelectedIndex + 1)
+                m = _scatterPlot.Legend.GroupOrder(CheckedList4.SelectedIndex + 1)
                 _scatterPlot.Legend.GLab(m).TxT.Text = TextBox10().Text
-            Case GetTextBoxControl102().Name
-                _scatterPlot.Legend.TLab(_groupIndexes(get_CheckedList1().SelectedIndex + 1)).CombiningText = GetTextBoxControl102().Text
-            Case GetTextBoxNcSlot1().Name
-                _scatterPlot.Legend.VLab(_vLabIndexes(get_CheckedList3().SelectedIndex + 1)).TxT.Text = GetTextBoxNcSlot1().Text
-            Case GetTextBoxNcSlot2().Name
-                _scatterPlot.Legend.SLab(_sLabIndexes(get_CheckedList2().SelectedIndex + 1)).TxT.Text = GetTextBoxNcSlot2().Text
-            Case get_TextBox1().Name
-                l = _scatterPlot.Legend.GroupOrder(get_CheckedList4().SelectedIndex + 1)
-                _scatterPlot.Legend.GLab(l).Title.Text = get_TextBox1().Text
-            Case get_TextBox2().Name
-                _scatterPlot.Legend.TLab(_groupIndexes(get_CheckedList1().SelectedIndex + 1)).Title.Text = get_TextBox2().Text
-            Case get_TextBox3().Name
-                _scatterPlot.Legend.VLab(_vLabIndexes(get_CheckedList3().SelectedIndex + 1)).Title.Text = get_TextBox3().Text
-            Case get_TextBox01().Name
-                _scatterPlot.Legend.SLab(_sLabIndexes(get_CheckedList2().SelectedIndex + 1)).Title.Text = get_TextBox01().Text
+            Case TextBoxControl102.Name
+                _scatterPlot.Legend.TLab(_groupIndexes(CheckedList1.SelectedIndex + 1)).CombiningText = TextBoxControl102.Text
+            Case TextBoxNcSlot1.Name
+                _scatterPlot.Legend.VLab(_vLabIndexes(CheckedList3.SelectedIndex + 1)).TxT.Text = TextBoxNcSlot1.Text
+            Case TextBoxNcSlot2.Name
+                _scatterPlot.Legend.SLab(_sLabIndexes(CheckedList2.SelectedIndex + 1)).TxT.Text = TextBoxNcSlot2.Text
+            Case TextBox1.Name
+                l = _scatterPlot.Legend.GroupOrder(CheckedList4.SelectedIndex + 1)
+                _scatterPlot.Legend.GLab(l).Title.Text = TextBox1.Text
+            Case TextBox2.Name
+                _scatterPlot.Legend.TLab(_groupIndexes(CheckedList1.SelectedIndex + 1)).Title.Text = TextBox2.Text
+            Case TextBox3.Name
+                _scatterPlot.Legend.VLab(_vLabIndexes(CheckedList3.SelectedIndex + 1)).Title.Text = TextBox3.Text
+            Case TextBox01.Name
+                _scatterPlot.Legend.SLab(_sLabIndexes(CheckedList2.SelectedIndex + 1)).Title.Text = TextBox01.Text
             ' Any other text box saves nothing. It only rebuilds the group list for the group
             ' selected in CheckedList4.
             Case Else
-                k = _scatterPlot.Legend.GroupOrder(get_CheckedList4().SelectedIndex + 1)
+                k = _scatterPlot.Legend.GroupOrder(CheckedList4.SelectedIndex + 1)
                 PopulateGroupList(k)
         End Select
         ' Every saved edit triggers a redraw.
