@@ -3063,14 +3063,6 @@ Partial Class ScatterPlotErrorFrm
         Me.tabPage_3.SuspendLayout()
         Me.tabPage_12.SuspendLayout()
         Me.PanelFormBack1.SuspendLayout()
-        CType(Me.SplitContainer1, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.SplitContainer1.Panel1.SuspendLayout()
-        Me.SplitContainer1.Panel2.SuspendLayout()
-        Me.SplitContainer1.SuspendLayout()
-        CType(Me.SplitContainer2, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.SplitContainer2.Panel1.SuspendLayout()
-        Me.SplitContainer2.Panel2.SuspendLayout()
-        Me.SplitContainer2.SuspendLayout()
         Me.TabPage_1.SuspendLayout()
         Me.TabPage_2.SuspendLayout()
         Me.TabPage_6.SuspendLayout()
@@ -3084,14 +3076,6 @@ Partial Class ScatterPlotErrorFrm
         Me.TabPage8.SuspendLayout()
         Me.TabPage9.SuspendLayout()
         Me.TabPage16.SuspendLayout()
-        CType(Me.SplitContainer3, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.SplitContainer3.Panel1.SuspendLayout()
-        Me.SplitContainer3.Panel2.SuspendLayout()
-        Me.SplitContainer3.SuspendLayout()
-        CType(Me.MainSplitter, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.MainSplitter.Panel1.SuspendLayout()
-        Me.MainSplitter.Panel2.SuspendLayout()
-        Me.MainSplitter.SuspendLayout()
         CType(Me.SideSplitter, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SideSplitter.Panel1.SuspendLayout()
         Me.SideSplitter.Panel2.SuspendLayout()
@@ -6005,18 +5989,10 @@ Partial Class ScatterPlotErrorFrm
         Me.PanelFormBack1.Controls.Add(Me.SplitContainer01)
         Me.PanelFormBack1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.PanelFormBack1.Name = "PanelFormBack1"
-        '
-        'SplitContainer1
-        '
-        Me.SplitContainer1.Panel1.Controls.Add(Me.SplitContainer2)
         Me.SplitContainer1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.SplitContainer1.Name = "SplitContainer1"
         Me.SplitContainer1.Size = New System.Drawing.Size(957, 790)
         Me.SplitContainer1.SplitterDistance = 400
-        '
-        'SplitContainer2
-        '
-        Me.SplitContainer2.Panel1.Controls.Add(Me.SplitContainer3)
         Me.SplitContainer2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.SplitContainer2.Name = "SplitContainer2"
         Me.SplitContainer2.Size = New System.Drawing.Size(957, 790)
@@ -6810,10 +6786,6 @@ Partial Class ScatterPlotErrorFrm
         Me.LabelNC33.Name = "LabelNC33"
         Me.Check_InteriorFill.Name = "Check_InteriorFill"
         Me.PanelNC71.Name = "PanelNC71"
-        '
-        'SplitContainer3
-        '
-        Me.SplitContainer3.Panel1.Controls.Add(Me.MainSplitter)
         Me.SplitContainer3.Dock = System.Windows.Forms.DockStyle.Fill
         Me.SplitContainer3.Name = "SplitContainer3"
         Me.SplitContainer3.Size = New System.Drawing.Size(957, 790)
@@ -7501,10 +7473,6 @@ Partial Class ScatterPlotErrorFrm
         Me.ListBox01.Name = "ListBox01"
         Me.ListBox1.Name = "ListBox1"
         Me.ListBox2.Name = "ListBox2"
-        '
-        'MainSplitter
-        '
-        Me.MainSplitter.Panel1.Controls.Add(Me.SideSplitter)
         Me.MainSplitter.Dock = System.Windows.Forms.DockStyle.Fill
         Me.MainSplitter.Name = "MainSplitter"
         Me.MainSplitter.Size = New System.Drawing.Size(957, 790)
@@ -7735,6 +7703,10 @@ Partial Class ScatterPlotErrorFrm
         Me.SplitContainer01.Panel1.Controls.Add(Me.PanelCurved01)
         Me.SplitContainer01.Panel1.Controls.Add(Me.PictureBox01)
         Me.SplitContainer01.Panel2.Controls.Add(Me.SplitContainer1)
+        Me.SplitContainer01.Panel2.Controls.Add(Me.SplitContainer2)
+        Me.SplitContainer01.Panel2.Controls.Add(Me.SplitContainer3)
+        Me.SplitContainer01.Panel2.Controls.Add(Me.MainSplitter)
+        Me.SplitContainer01.Panel2.Controls.Add(Me.SideSplitter)
         Me.SplitContainer01.Dock = System.Windows.Forms.DockStyle.Fill
         Me.SplitContainer01.Orientation = System.Windows.Forms.Orientation.Horizontal
         Me.SplitContainer01.Name = "SplitContainer01"
@@ -7772,14 +7744,6 @@ Partial Class ScatterPlotErrorFrm
         Me.SideSplitter.Panel2.ResumeLayout(False)
         CType(Me.SideSplitter, System.ComponentModel.ISupportInitialize).EndInit()
         Me.SideSplitter.ResumeLayout(False)
-        Me.MainSplitter.Panel1.ResumeLayout(False)
-        Me.MainSplitter.Panel2.ResumeLayout(False)
-        CType(Me.MainSplitter, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.MainSplitter.ResumeLayout(False)
-        Me.SplitContainer3.Panel1.ResumeLayout(False)
-        Me.SplitContainer3.Panel2.ResumeLayout(False)
-        CType(Me.SplitContainer3, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.SplitContainer3.ResumeLayout(False)
         Me.TabPage16.ResumeLayout(False)
         Me.TabPage9.ResumeLayout(False)
         Me.TabPage8.ResumeLayout(False)
@@ -7793,14 +7757,6 @@ Partial Class ScatterPlotErrorFrm
         Me.TabPage_6.ResumeLayout(False)
         Me.TabPage_2.ResumeLayout(False)
         Me.TabPage_1.ResumeLayout(False)
-        Me.SplitContainer2.Panel1.ResumeLayout(False)
-        Me.SplitContainer2.Panel2.ResumeLayout(False)
-        CType(Me.SplitContainer2, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.SplitContainer2.ResumeLayout(False)
-        Me.SplitContainer1.Panel1.ResumeLayout(False)
-        Me.SplitContainer1.Panel2.ResumeLayout(False)
-        CType(Me.SplitContainer1, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.SplitContainer1.ResumeLayout(False)
         Me.PanelFormBack1.ResumeLayout(False)
         Me.tabPage_12.ResumeLayout(False)
         Me.tabPage_3.ResumeLayout(False)
