@@ -36,9 +36,9 @@ Partial Public NotInheritable Class BAPlotFrm
 			End If
 
 			If .CustomLabel = 0 Then
-				CheckBox15.Checked = False
+				GetCheckBox15.Checked = False
 			Else
-				CheckBox15.Checked = True
+				GetCheckBox15.Checked = True
 			End If
 
 			If .CustomLayout = 0 Then
@@ -48,32 +48,32 @@ Partial Public NotInheritable Class BAPlotFrm
 			End If
 
 			If .CustomTitle = 0 Then
-				CheckBox9.Checked = False
+				GetCheckBox9.Checked = False
 			Else
-				CheckBox9.Checked = True
+				GetCheckBox9.Checked = True
 			End If
 
 			If .CustomSize = 0 Then
-				CheckBox14.Checked = False
+				GetCheckBox14.Checked = False
 			Else
-				CheckBox14.Checked = True
+				GetCheckBox14.Checked = True
 			End If
 
 			If .NewColumn = 0 Then
-				CheckBox1.Checked = False
+				GetCheckBox1.Checked = False
 			Else
-				CheckBox1.Checked = True
+				GetCheckBox1.Checked = True
 			End If
 			If .ShowVertSpace = 0 Then
-				checkBox5.Checked = False
+				GetCheckBox5.Checked = False
 			Else
-				checkBox5.Checked = True
+				GetCheckBox5.Checked = True
 			End If
 
-			TextBox10.Text = .TxT.Text
-			TextBox15.Text = .Title.Text
+			GetTextBox10.Text = .TxT.Text
+			GetTextBox15.Text = .Title.Text
 			MarginSpinBox.Value = .SymbolSize
-			SpinBox1.Value = .VerticalSpace
+			GetSpinBox1.Value = .VerticalSpace
 		End With
 	End Sub
 
@@ -94,12 +94,12 @@ Partial Public NotInheritable Class BAPlotFrm
 				GetPanel33.Enabled = True
 			End If
 
-			TextBox4.Text = .X1
-			TextBox23.Text = .X2
-			TextBox3.Text = .Y1
-			TextBox13.Text = .Y2
+			GetTextBox4.Text = .X1
+			GetTextBox23.Text = .X2
+			GetTextBox3.Text = .Y1
+			GetTextBox13.Text = .Y2
 
-			Call PlotRenderer3.DrawLinePreview(0, SplitButton12, .Line)
+			Call PlotRenderer3.DrawLinePreview(0, GetSplitButton12, .Line)
 		End With
 	End Sub
 
@@ -115,11 +115,11 @@ Partial Public NotInheritable Class BAPlotFrm
 				End If
 				GetTextBox5.Text = .Text
 				' Each position value is taken from the slot of the comment's current LayType.
-				TextBox7.Text = .LocationV(.LayType)
-				TextBox6.Text = .LocationH(.LayType)
-				SpinBox22.Value = .Rotation(.LayType)
-				SpinBox33.Value = .ShiftV(.LayType)
-				SpinBox4.Value = .ShiftH(.LayType)
+				GetTextBox7.Text = .LocationV(.LayType)
+				GetTextBox6.Text = .LocationH(.LayType)
+				GetSpinBox22.Value = .Rotation(.LayType)
+				GetSpinBox33.Value = .ShiftV(.LayType)
+				GetSpinBox4.Value = .ShiftH(.LayType)
 				StartBackgroundRender()
 			End With
 		End If
@@ -187,9 +187,9 @@ Partial Public NotInheritable Class BAPlotFrm
 				End If
 
 				If .ShowByGroups = 0 Then
-					CheckBox7.Checked = False
+					GetCheckBox7.Checked = False
 				Else
-					CheckBox7.Checked = True
+					GetCheckBox7.Checked = True
 				End If
 
 				If .CustomFont = 0 Then
@@ -205,9 +205,9 @@ Partial Public NotInheritable Class BAPlotFrm
 				End If
 
 				If .CustomTitle = 0 Then
-					CheckBox102.Checked = False
+					GetCheckBox102.Checked = False
 				Else
-					CheckBox102.Checked = True
+					GetCheckBox102.Checked = True
 				End If
 
 				If .CustomWidth = 0 Then
@@ -222,24 +222,24 @@ Partial Public NotInheritable Class BAPlotFrm
 					CheckBox62.Checked = True
 				End If
 
-				ComboBox6.SelectedIndex = .ShowSymbols
-				ComboBox7.SelectedIndex = .LabelOrder
-				TextBox14.Text = .CombiningText
+				GetComboBox6.SelectedIndex = .ShowSymbols
+				GetComboBox7.SelectedIndex = .LabelOrder
+				GetTextBox14.Text = .CombiningText
 				If .NewColumn = 0 Then
-					CheckBox45.Checked = False
+					GetCheckBox45.Checked = False
 				Else
-					CheckBox45.Checked = True
+					GetCheckBox45.Checked = True
 				End If
 				If .ShowVertSpace = 0 Then
-					CheckBox6.Checked = False
+					GetCheckBox6.Checked = False
 				Else
-					CheckBox6.Checked = True
+					GetCheckBox6.Checked = True
 				End If
-				TextBox22.Text = .Title.Text
+				GetTextBox22.Text = .Title.Text
 				ComboBox4.Text = .TxT.Text
 				SpinBox2.Value = .Width
 				SpinBox3.Value = .Length
-				SpinBox23.Value = .VerticalSpace
+				GetSpinBox23.Value = .VerticalSpace
 				StartBackgroundRender()
 			End With
 		End If
@@ -265,51 +265,51 @@ Partial Public NotInheritable Class BAPlotFrm
 				End If
 
 				If .CustomFont = 0 Then
-					CheckBox410.Checked = False
+					GetCheckBox410.Checked = False
 				Else
-					CheckBox410.Checked = True
+					GetCheckBox410.Checked = True
 				End If
 
 				If .CustomLayout = 0 Then
-					CheckBox37.Checked = False
+					GetCheckBox37.Checked = False
 				Else
-					CheckBox37.Checked = True
+					GetCheckBox37.Checked = True
 				End If
 
 				If .CustomTitle = 0 Then
-					CheckBox11.Checked = False
+					GetCheckBox11.Checked = False
 				Else
-					CheckBox11.Checked = True
+					GetCheckBox11.Checked = True
 				End If
 
 				If .CustomWidth = 0 Then
-					CheckBox22.Checked = False
+					GetCheckBox22.Checked = False
 				Else
-					CheckBox22.Checked = True
+					GetCheckBox22.Checked = True
 				End If
 
 				If .CustomLength = 0 Then
-					CheckBox12.Checked = False
+					GetCheckBox12.Checked = False
 				Else
-					CheckBox12.Checked = True
+					GetCheckBox12.Checked = True
 				End If
 
 				If .NewColumn = 0 Then
-					checkBox2.Checked = False
+					GetCheckBox2.Checked = False
 				Else
-					checkBox2.Checked = True
+					GetCheckBox2.Checked = True
 				End If
 				If .ShowVertSpace = 0 Then
-					CheckBox72.Checked = False
+					GetCheckBox72.Checked = False
 				Else
-					CheckBox72.Checked = True
+					GetCheckBox72.Checked = True
 				End If
 
-				TextBox12.Text = .TxT.Text
-				TextBox32.Text = .Title.Text
-				SpinBox2.Value = .Width
-				SpinBox15.Value = .Length
-				SpinBox34.Value = .VerticalSpace
+				GetTextBox12.Text = .TxT.Text
+				GetTextBox32.Text = .Title.Text
+				GetSpinBox2.Value = .Width
+				GetSpinBox15.Value = .Length
+				GetSpinBox34.Value = .VerticalSpace
 			End With
 		End If
 	End Sub
@@ -335,30 +335,30 @@ Partial Public NotInheritable Class BAPlotFrm
 				End If
 
 				If .CustomFont = 0 Then
-					CheckBox63.Checked = False
+					GetCheckBox63.Checked = False
 				Else
-					CheckBox63.Checked = True
+					GetCheckBox63.Checked = True
 				End If
 
 				If .CustomLayout = 0 Then
-					CheckBox55.Checked = False
+					GetCheckBox55.Checked = False
 				Else
-					CheckBox55.Checked = True
+					GetCheckBox55.Checked = True
 				End If
 
 				If .CustomTitle = 0 Then
-					CheckBox13.Checked = False
+					GetCheckBox13.Checked = False
 				Else
-					CheckBox13.Checked = True
+					GetCheckBox13.Checked = True
 				End If
 				If .CustomSize = 0 Then
-					CheckBox54.Checked = False
+					GetCheckBox54.Checked = False
 				Else
-					CheckBox54.Checked = True
+					GetCheckBox54.Checked = True
 				End If
 
-				TextBox2.Text = .TxT.Text
-				TextBox1.Text = .Title.Text
+				GetTextBox2.Text = .TxT.Text
+				GetTextBox1.Text = .Title.Text
 				If .SymbolSize > 0 Then
 					GetSpinBox11.Value = .SymbolSize
 				Else
@@ -369,16 +369,16 @@ Partial Public NotInheritable Class BAPlotFrm
 				End If
 
 				If .NewColumn = 0 Then
-					CheckBox34.Checked = False
+					GetCheckBox34.Checked = False
 				Else
-					CheckBox34.Checked = True
+					GetCheckBox34.Checked = True
 				End If
 				If .ShowVertSpace = 0 Then
-					CheckBox8.Checked = False
+					GetCheckBox8.Checked = False
 				Else
-					CheckBox8.Checked = True
+					GetCheckBox8.Checked = True
 				End If
-				SpinBox43.Value = .VerticalSpace
+				GetSpinBox43.Value = .VerticalSpace
 				' Skipped while _isLoading, so that filling the controls does not trigger a legend
 				' symbol sync.
 				If Not _isLoading Then
@@ -400,9 +400,9 @@ Partial Public NotInheritable Class BAPlotFrm
 				GetPanel62.Enabled = True
 			End If
 
-			TextBox9.Text = .LocationX
+			GetTextBox9.Text = .LocationX
 			TextBoxLocationY.Text = .LocationY
-			Call PlotFormFactory.DrawSymbolImage(3, _plot.ExtraSymbols.Group(k), SplitButton22.Image)
+			Call PlotFormFactory.DrawSymbolImage(3, _plot.ExtraSymbols.Group(k), GetSplitButton22.Image)
 		End With
 	End Sub
 
@@ -416,7 +416,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		' order fails the casts.
 		plpIO = CType(CType(e.Argument(0), PlotPresets.BAPlotType).Clone(), PlotPresets.BAPlotType)
 		plpIN = CType(CType(e.Argument(1), PlotPresets.BAPlotInType).Clone(), PlotPresets.BAPlotInType)
-		Call PlotLayout.Render(plpIN, plpIO, BackgroundWorker94)
+		Call PlotLayout.Render(plpIN, plpIO, GetBackgroundWorker94)
 	End Sub
 
 	Private Sub RunPlotCompleted(ByVal d As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
@@ -425,7 +425,7 @@ Partial Public NotInheritable Class BAPlotFrm
 				If Me.WindowState <> FormWindowState.Minimized Then
 					' The image is loaded only for a render that was not cancelled, on an
 					' initialized form that is not minimized.
-					Call ChartHelpers.LoadImageFile(_plotInType.SPL.MetaFileName, PictureBox78)
+					Call ChartHelpers.LoadImageFile(_plotInType.SPL.MetaFileName, GetPictureBox78)
 				End If
 			End If
 			' Counts only renders that were not cancelled.

@@ -104,27 +104,27 @@ Partial Class BAPlotFrm
         End Select
 
         If _plotIndexA = 0 Then
-            ButtonNC3.Enabled = False
+            GetButtonNc3().Enabled = False
         Else
-            ButtonNC3.Enabled = True
+            GetButtonNc3().Enabled = True
         End If
 
         If _lowerMajorActive = 0 Then
-            ButtonNC4.Enabled = False
+            GetButtonNc4().Enabled = False
         Else
-            ButtonNC4.Enabled = True
+            GetButtonNc4().Enabled = True
         End If
 
         If _plotIndexC = 0 Then
-            buttonNc7.Enabled = False
+            GetButtonNc7().Enabled = False
         Else
-            buttonNc7.Enabled = True
+            GetButtonNc7().Enabled = True
         End If
 
         If _lowerMinorActive = 0 Then
-            ButtonSlot19.Enabled = False
+            GetButtonSlot19().Enabled = False
         Else
-            ButtonSlot19.Enabled = True
+            GetButtonSlot19().Enabled = True
         End If
 
     End Sub

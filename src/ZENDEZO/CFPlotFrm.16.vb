@@ -111,27 +111,27 @@ Partial Public NotInheritable Class CFPlotFrm
         ' Button8 follows _seriesIndex, Button9 _lowerMajorMarks, Button122 _groupIndex and
         ' Button012 _itemIndex.
         If _seriesIndex = 0 Then
-            Button8.Enabled = False
+            GetButton8().Enabled = False
         Else
-            Button8.Enabled = True
+            GetButton8().Enabled = True
         End If
 
         If _lowerMajorMarks = 0 Then
-            Button9.Enabled = False
+            GetButton9().Enabled = False
         Else
-            Button9.Enabled = True
+            GetButton9().Enabled = True
         End If
 
         If _groupIndex = 0 Then
-            Button122.Enabled = False
+            GetButton122().Enabled = False
         Else
-            Button122.Enabled = True
+            GetButton122().Enabled = True
         End If
 
         If _itemIndex = 0 Then
-            Button012.Enabled = False
+            GetButton012().Enabled = False
         Else
-            Button012.Enabled = True
+            GetButton012().Enabled = True
         End If
 
     End Sub

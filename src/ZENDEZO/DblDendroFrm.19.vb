@@ -232,31 +232,31 @@ Partial Public NotInheritable Class DblDendroFrm
 
     Private Sub SyncLegendRadioButtons()
         If Not _isInitialized Then
-            AddHandler OuterPosRadio0.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler OuterPosRadio1.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler OuterPosRadio2.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler OuterPosRadio6.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler InnerPosRadio0.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler InnerPosRadio1.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler InnerPosRadio2.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler OuterPosRadio9.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler OuterPosRadio7.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler InnerPosRadio7.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler InnerPosRadio12.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler InnerPosRadio10.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler OuterPosRadio10.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler OuterPosRadio8.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler InnerPosRadio3.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler InnerPosRadio4.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler InnerPosRadio5.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler OuterPosRadio11.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler OuterPosRadio3.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler OuterPosRadio4.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler OuterPosRadio5.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler RadioButton4.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler RadioButton3.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler RadioButton2.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler RadioButton1.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetOuterPosRadio0().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetOuterPosRadio1().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetOuterPosRadio2().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetOuterPosRadio6().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetInnerPosRadio0().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetInnerPosRadio1().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetInnerPosRadio2().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetOuterPosRadio9().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetOuterPosRadio7().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetInnerPosRadio7().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetInnerPosRadio12().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetInnerPosRadio10().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetOuterPosRadio10().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetOuterPosRadio8().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetInnerPosRadio3().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetInnerPosRadio4().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetInnerPosRadio5().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetOuterPosRadio11().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetOuterPosRadio3().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetOuterPosRadio4().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetOuterPosRadio5().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetRadioButton4().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetRadioButton3().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetRadioButton2().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetRadioButton1().CheckedChanged, AddressOf LegendPositionChanged
         End If
 
         ' Inside 0 selects the outer radio set and 1 the inner set; any other value leaves every
@@ -265,62 +265,62 @@ Partial Public NotInheritable Class DblDendroFrm
             Case 0
                 Select Case _dendroStructure.Legend.Position
                     Case 0
-                        OuterPosRadio0.Checked = True
+                        GetOuterPosRadio0().Checked = True
                     Case 1
-                        OuterPosRadio1.Checked = True
+                        GetOuterPosRadio1().Checked = True
                     Case 2
-                        OuterPosRadio2.Checked = True
+                        GetOuterPosRadio2().Checked = True
                     Case 3
-                        OuterPosRadio3.Checked = True
+                        GetOuterPosRadio3().Checked = True
                     Case 4
-                        OuterPosRadio4.Checked = True
+                        GetOuterPosRadio4().Checked = True
                     Case 5
-                        OuterPosRadio5.Checked = True
+                        GetOuterPosRadio5().Checked = True
                     Case 6
-                        OuterPosRadio6.Checked = True
+                        GetOuterPosRadio6().Checked = True
                     Case 7
-                        OuterPosRadio7.Checked = True
+                        GetOuterPosRadio7().Checked = True
                     Case 8
-                        OuterPosRadio8.Checked = True
+                        GetOuterPosRadio8().Checked = True
                     Case 9
-                        OuterPosRadio9.Checked = True
+                        GetOuterPosRadio9().Checked = True
                     Case 10
-                        OuterPosRadio10.Checked = True
+                        GetOuterPosRadio10().Checked = True
                     Case 11
-                        OuterPosRadio11.Checked = True
+                        GetOuterPosRadio11().Checked = True
                     ' There is no outer radio for position 12. Positions 13 to 16 map to
                     ' RadioButton4 down to RadioButton1, in reverse order.
                     Case 13
-                        RadioButton4.Checked = True
+                        GetRadioButton4().Checked = True
                     Case 14
-                        RadioButton3.Checked = True
+                        GetRadioButton3().Checked = True
                     Case 15
-                        RadioButton2.Checked = True
+                        GetRadioButton2().Checked = True
                     Case 16
-                        RadioButton1.Checked = True
+                        GetRadioButton1().Checked = True
                 End Select
             Case 1
                 ' The inner set covers only positions 0 to 5, 7, 10 and 12. Other positions check
                 ' nothing, so an earlier selection stays visible.
                 Select Case _dendroStructure.Legend.Position
                     Case 0
-                        InnerPosRadio0.Checked = True
+                        GetInnerPosRadio0().Checked = True
                     Case 1
-                        InnerPosRadio1.Checked = True
+                        GetInnerPosRadio1().Checked = True
                     Case 2
-                        InnerPosRadio2.Checked = True
+                        GetInnerPosRadio2().Checked = True
                     Case 3
-                        InnerPosRadio3.Checked = True
+                        GetInnerPosRadio3().Checked = True
                     Case 4
-                        InnerPosRadio4.Checked = True
+                        GetInnerPosRadio4().Checked = True
                     Case 5
-                        InnerPosRadio5.Checked = True
+                        GetInnerPosRadio5().Checked = True
                     Case 7
-                        InnerPosRadio7.Checked = True
+                        GetInnerPosRadio7().Checked = True
                     Case 12
-                        InnerPosRadio12.Checked = True
+                        GetInnerPosRadio12().Checked = True
                     Case 10
-                        InnerPosRadio10.Checked = True
+                        GetInnerPosRadio10().Checked = True
                 End Select
         End Select
     End Sub
@@ -360,43 +360,43 @@ Partial Public NotInheritable Class DblDendroFrm
             ' Any nonzero flag counts as set. Setting Checked can raise the CheckedChanged
             ' handlers wired by the helpers above.
             If .CustomFont = 0 Then
-                CheckBox76.Checked = False
+                GetCheckBox76().Checked = False
             Else
-                CheckBox76.Checked = True
+                GetCheckBox76().Checked = True
             End If
             If .CustomLabel = 0 Then
-                CheckBox74.Checked = False
+                GetCheckBox74().Checked = False
             Else
-                CheckBox74.Checked = True
+                GetCheckBox74().Checked = True
             End If
             If .CustomLayout = 0 Then
-                CheckBox78.Checked = False
+                GetCheckBox78().Checked = False
             Else
-                CheckBox78.Checked = True
+                GetCheckBox78().Checked = True
             End If
             If .CustomTitle = 0 Then
-                CheckBox29.Checked = False
+                GetCheckBox29().Checked = False
             Else
-                CheckBox29.Checked = True
+                GetCheckBox29().Checked = True
             End If
             If .CustomSize = 0 Then
-                CheckBoxSlot29.Checked = False
+                GetCheckBoxSlot29().Checked = False
             Else
-                CheckBoxSlot29.Checked = True
+                GetCheckBoxSlot29().Checked = True
             End If
             If .NewColumn = 0 Then
-                CheckBoxSlot52.Checked = False
+                GetCheckBoxSlot52().Checked = False
             Else
-                CheckBoxSlot52.Checked = True
+                GetCheckBoxSlot52().Checked = True
             End If
             If .ShowVertSpace = 0 Then
-                CheckBox10.Checked = False
+                GetCheckBox10().Checked = False
             Else
-                CheckBox10.Checked = True
+                GetCheckBox10().Checked = True
             End If
             GetTextBox60().Text = .TxT.Text
             GetTextBox28().Text = .Title.Text
-            SymbolSizeSpinBox.Value = .SymbolSize
+            GetSymbolSizeSpinBox().Value = .SymbolSize
             GetSpinBox09().Value = .VerticalSpace
         End With
     End Sub
@@ -410,20 +410,20 @@ Partial Public NotInheritable Class DblDendroFrm
         With _dendroStructure.Line(lineIndex + 1)
             If Not isChecked Then
                 .Active = 0
-                LinePanel.Enabled = False
+                GetLinePanel().Enabled = False
             Else
                 .Active = 1
-                LinePanel.Enabled = True
+                GetLinePanel().Enabled = True
             End If
-            LineX1TextBox.Text = .X1
-            LineX2TextBox.Text = .X2
-            LineY1TextBox.Text = .Y1
-            LineY2TextBox.Text = .Y2
+            GetLineX1TextBox().Text = .X1
+            GetLineX2TextBox().Text = .X2
+            GetLineY1TextBox().Text = .Y1
+            GetLineY2TextBox().Text = .Y2
             ' The preview is drawn on a local reference and then handed back through
             ' SetLineSplitButton.
-            Dim lineButton As SplitButton = LineSplitButton
+            Dim lineButton As SplitButton = GetLineSplitButton()
             PlotRenderer3.DrawLinePreview(0, lineButton, .Line)
-            LineSplitButton = lineButton
+            SetLineSplitButton(lineButton)
         End With
         ' Legend labels are rebuilt from NumLines - 1, so they stay in step with the line that may
         ' have just been activated or deactivated.

@@ -28,39 +28,39 @@ Partial Public NotInheritable Class DblDendroFrm
                         GetPanel3.Enabled = True
                     End If
                     If .CustomFont = 0 Then
-                        CheckBox42.Checked = False
+                        GetCheckBox42.Checked = False
                     Else
-                        CheckBox42.Checked = True
+                        GetCheckBox42.Checked = True
                     End If
                     If .CustomLayout = 0 Then
-                        CheckBox35.Checked = False
+                        GetCheckBox35.Checked = False
                     Else
-                        CheckBox35.Checked = True
+                        GetCheckBox35.Checked = True
                     End If
                     If .CustomTitle = 0 Then
-                        CheckBox362.Checked = False
+                        GetCheckBox362.Checked = False
                     Else
-                        CheckBox362.Checked = True
+                        GetCheckBox362.Checked = True
                     End If
                     If .CustomWidth = 0 Then
-                        CheckBox2.Checked = False
+                        GetCheckBox2.Checked = False
                     Else
-                        CheckBox2.Checked = True
+                        GetCheckBox2.Checked = True
                     End If
                     If .CustomLength = 0 Then
-                        CheckBox1.Checked = False
+                        GetCheckBox1.Checked = False
                     Else
-                        CheckBox1.Checked = True
+                        GetCheckBox1.Checked = True
                     End If
                     If .NewColumn = 0 Then
-                        CheckBoxSlot31.Checked = False
+                        GetCheckBoxSlot31.Checked = False
                     Else
-                        CheckBoxSlot31.Checked = True
+                        GetCheckBoxSlot31.Checked = True
                     End If
                     If .ShowVertSpace = 0 Then
-                        CheckBox13.Checked = False
+                        GetCheckBox13.Checked = False
                     Else
-                        CheckBox13.Checked = True
+                        GetCheckBox13.Checked = True
                     End If
                     GetTextBox1.Text = .TxT.Text
                     GetTextBox35.Text = .Title.Text
@@ -90,24 +90,24 @@ Partial Public NotInheritable Class DblDendroFrm
                         GetPanel112.Enabled = True
                     End If
                     If .CustomFont = 0 Then
-                        CheckBox6.Checked = False
+                        GetCheckBox6.Checked = False
                     Else
-                        CheckBox6.Checked = True
+                        GetCheckBox6.Checked = True
                     End If
                     If .CustomLayout = 0 Then
-                        CheckBox5.Checked = False
+                        GetCheckBox5.Checked = False
                     Else
-                        CheckBox5.Checked = True
+                        GetCheckBox5.Checked = True
                     End If
                     If .CustomTitle = 0 Then
-                        CheckBox41.Checked = False
+                        GetCheckBox41.Checked = False
                     Else
-                        CheckBox41.Checked = True
+                        GetCheckBox41.Checked = True
                     End If
                     If .CustomSize = 0 Then
-                        CheckBoxSlot38.Checked = False
+                        GetCheckBoxSlot38.Checked = False
                     Else
-                        CheckBoxSlot38.Checked = True
+                        GetCheckBoxSlot38.Checked = True
                     End If
                     GetTextBox2.Text = .TxT.Text
                     GetTextBox40.Text = .Title.Text
@@ -120,14 +120,14 @@ Partial Public NotInheritable Class DblDendroFrm
                         GetSpinBoxSlot36.Value = CDec(.SymbolSize)
                     End If
                     If .NewColumn = 0 Then
-                        CheckBoxSlot32.Checked = False
+                        GetCheckBoxSlot32.Checked = False
                     Else
-                        CheckBoxSlot32.Checked = True
+                        GetCheckBoxSlot32.Checked = True
                     End If
                     If .ShowVertSpace = 0 Then
-                        CheckBox16.Checked = False
+                        GetCheckBox16.Checked = False
                     Else
-                        CheckBox16.Checked = True
+                        GetCheckBox16.Checked = True
                     End If
                     GetSpinBox15.Value = CDec(.VerticalSpace)
                     ' The extra symbol legend is reapplied only while rows are not flipped.
@@ -165,11 +165,11 @@ Partial Public NotInheritable Class DblDendroFrm
         Private Sub LoadLocalizedText()
 
             With Me
-                .CheckBoxSlot33.Text = Reporting.StringTable.ReadString(147762)
+                .GetCheckBoxSlot33.Text = Reporting.StringTable.ReadString(147762)
 
-                .HeadingUnderline88.LabelText = Reporting.StringTable.ReadString(153880)
-                .HeadingUnderline70.LabelText = Reporting.StringTable.ReadString(147809)
-                .SettingsTab.Text = Reporting.StringTable.ReadString(153911)
+                .GetHeadingUnderline88.LabelText = Reporting.StringTable.ReadString(153880)
+                .GetHeadingUnderline70.LabelText = Reporting.StringTable.ReadString(147809)
+                .GetSettingsTab.Text = Reporting.StringTable.ReadString(153911)
 
             End With
 

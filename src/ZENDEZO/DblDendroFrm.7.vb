@@ -21,21 +21,21 @@ Partial Public NotInheritable Class DblDendroFrm
         'Display that wait a minute cursor
         Cursor.Current = Cursors.WaitCursor
 
-        OptionCheckBox.Checked = GlobalSettings.ShowLegend
+        GetOptionCheckBox().Checked = GlobalSettings.ShowLegend
         ' The button shows only under a Test licence.
         ButtonNc14.Visible = (GlobalSettings.CurrentProjectInfo.LicenseWhat = Licensing.myLicense.Test)
         Dim ShowChecked As Boolean = GlobalSettings.ShowLegend
-        Dim previewPicture As PictureBox = PreviewPictureBox
+        Dim previewPicture As PictureBox = GetPreviewPictureBox()
         ChartHelpers.ApplyPictureDisplayMode(ShowChecked, previewPicture, 0)
         ' DirectCast throws if the control is not a PictureBoxNC.
-        PreviewPictureBox = DirectCast(previewPicture, PictureBoxNC)
-        Dim detailPanel As Panel = DetailPanel
-        Dim orangeButton As ButtonOrange = OrangeButton
-        Dim exitMenuItem As ToolStripMenuItem = ExitMenuItem
+        SetPreviewPictureBox(DirectCast(previewPicture, PictureBoxNC))
+        Dim detailPanel As Panel = GetDetailPanel()
+        Dim orangeButton As ButtonOrange = GetOrangeButton()
+        Dim exitMenuItem As ToolStripMenuItem = GetExitMenuItem()
         CurveFitting.AddVideoMenuItems(detailPanel, orangeButton, exitMenuItem)
-        ExitMenuItem = exitMenuItem
-        OrangeButton = orangeButton
-        DetailPanel = DirectCast(detailPanel, PanelNC)
+        SetExitMenuItem(exitMenuItem)
+        SetOrangeButton(orangeButton)
+        SetDetailPanel(DirectCast(detailPanel, PanelNC))
 
         Text = StringTable.ReadString(149619)
         _dendroStructure.PlotSubType = DendroInput.SPL.PlotSubType
@@ -136,18 +136,18 @@ Partial Public NotInheritable Class DblDendroFrm
 
                 ImageFactory.AdjustFormHeight(Me, GetComboBox25().Height + 2)
 
-                Dim shapeHolder As ShapeContainer = Shape08
+                Dim shapeHolder As ShapeContainer = GetShape08()
                 ImageFactory.AddShape(shapeHolder)
-                Shape08 = shapeHolder
-                shapeHolder = Shape07
+                SetShape08(shapeHolder)
+                shapeHolder = GetShape07()
                 ImageFactory.AddShape(shapeHolder)
-                Shape07 = shapeHolder
-                shapeHolder = Shape06
+                SetShape07(shapeHolder)
+                shapeHolder = GetShape06()
                 ImageFactory.AddShape(shapeHolder)
-                Shape06 = shapeHolder
-                shapeHolder = Shape05
+                SetShape06(shapeHolder)
+                shapeHolder = GetShape05()
                 ImageFactory.AddShape(shapeHolder)
-                Shape05 = shapeHolder
+                SetShape05(shapeHolder)
             End If
 
         End If

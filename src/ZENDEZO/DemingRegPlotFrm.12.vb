@@ -19,86 +19,86 @@ Partial Public NotInheritable Class DemingRegPlotFrm
             ' Buttons are matched by Name, so every radio button in this group needs a distinct
             ' name.
             Select Case CType(d, System.Windows.Forms.RadioButton).Name
-                Case RadioButton13.Name
+                Case GetRadioButton13().Name
                     ' Inside and Position are read as a pair, so the same Position code stands for
                     ' a different place when Inside is 1.
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 0
-                Case RadioButton12.Name
+                Case GetRadioButton12().Name
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 1
-                Case RadioButton11.Name
+                Case GetRadioButton11().Name
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 2
-                Case RadioButton10.Name
+                Case GetRadioButton10().Name
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 3
-                Case RadioButton9.Name
+                Case GetRadioButton9().Name
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 4
-                Case RadioButton8.Name
+                Case GetRadioButton8().Name
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 5
-                Case RadioButton4.Name
+                Case GetRadioButton4().Name
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 6
-                Case RadioButton3.Name
+                Case GetRadioButton3().Name
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 7
 
-                Case RadioButton2.Name
+                Case GetRadioButton2().Name
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 8
-                Case RadioButton7.Name
+                Case GetRadioButton7().Name
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 9
-                Case RadioButton6.Name
+                Case GetRadioButton6().Name
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 10
-                Case RadioButton5.Name
+                Case GetRadioButton5().Name
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 11
-                Case RadioButton47.Name
+                Case ReadRadioButton47().Name
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 13
-                Case RadioButton46.Name
+                Case ReadRadioButton46().Name
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 14
-                Case RadioButton45.Name
+                Case ReadRadioButton45().Name
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 15
-                Case RadioButton44.Name
+                Case ReadRadioButton44().Name
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 16
 
                 ' The inside codes are 0 to 5, 7, 12 and 10, not a running sequence. Copy each
                 ' pair exactly when adding or moving a button.
-                Case RadioButton1.Name
+                Case GetRadioButton1().Name
                     Plot.Legend.Inside = 1
                     Plot.Legend.Position = 0
-                Case RadioButton21.Name
+                Case GetRadioButton21().Name
                     Plot.Legend.Inside = 1
                     Plot.Legend.Position = 1
-                Case RadioButton20.Name
+                Case GetRadioButton20().Name
                     Plot.Legend.Inside = 1
                     Plot.Legend.Position = 2
-                Case RadioButton16.Name
+                Case GetRadioButton16().Name
                     Plot.Legend.Inside = 1
                     Plot.Legend.Position = 3
-                Case RadioButton15.Name
+                Case GetRadioButton15().Name
                     Plot.Legend.Inside = 1
                     Plot.Legend.Position = 4
-                Case RadioButton14.Name
+                Case GetRadioButton14().Name
                     Plot.Legend.Inside = 1
                     Plot.Legend.Position = 5
-                Case RadioButton19.Name
+                Case GetRadioButton19().Name
                     Plot.Legend.Inside = 1
                     Plot.Legend.Position = 7
 
-                Case RadioButton18.Name
+                Case GetRadioButton18().Name
                     Plot.Legend.Inside = 1
                     Plot.Legend.Position = 12
-                Case RadioButton17.Name
+                Case GetRadioButton17().Name
                     Plot.Legend.Inside = 1
                     Plot.Legend.Position = 10
             End Select
@@ -116,82 +116,82 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 		' Most settings store the raw SelectedIndex, so the item order in each drop-down must
 		' match the codes the plot stores. Reordering list items changes saved meanings.
 		Select Case CType(d, System.Windows.Forms.ComboBox).Name
-			Case ComboBoxNC3.Name
-				Plot.ConnFill.FillDirection = ComboBoxNC3.SelectedIndex
-			Case ComboBox2.Name
-				Plot.DemingRegFill.FillDirection = ComboBox2.SelectedIndex
+			Case GetComboBoxNC3().Name
+				Plot.ConnFill.FillDirection = GetComboBoxNC3().SelectedIndex
+			Case get_ComboBox2().Name
+				Plot.DemingRegFill.FillDirection = get_ComboBox2().SelectedIndex
 
-            Case ComboBoxNC5.Name
-                Plot.RegFill.FillDirection = ComboBoxNC5.SelectedIndex
-            Case ComboBoxNC2.Name
-                Plot.LoessFill.FillDirection = ComboBoxNC2.SelectedIndex
-            Case ComboBoxNC6.Name
-                Plot.MedSmoothFill.FillDirection = ComboBoxNC6.SelectedIndex
-            Case ComboBoxNC4.Name
-                Plot.PolyFill.FillDirection = ComboBoxNC4.SelectedIndex
-            Case ComboBoxNC8.Name
-                Plot.Line45FillDirection = ComboBoxNC8.SelectedIndex
-            Case ComboBoxNC7.Name
-                Plot.SplineFill.FillDirection = ComboBoxNC7.SelectedIndex
+            Case GetComboBoxNC5().Name
+                Plot.RegFill.FillDirection = GetComboBoxNC5().SelectedIndex
+            Case GetComboBoxNC2().Name
+                Plot.LoessFill.FillDirection = GetComboBoxNC2().SelectedIndex
+            Case GetComboBoxNC6().Name
+                Plot.MedSmoothFill.FillDirection = GetComboBoxNC6().SelectedIndex
+            Case GetComboBoxNC4().Name
+                Plot.PolyFill.FillDirection = GetComboBoxNC4().SelectedIndex
+            Case GetComboBoxNC8().Name
+                Plot.Line45FillDirection = GetComboBoxNC8().SelectedIndex
+            Case GetComboBoxNC7().Name
+                Plot.SplineFill.FillDirection = GetComboBoxNC7().SelectedIndex
 
-            Case MethodComboBox.Name
-                Plot.ConnLine.Option1 = MethodComboBox.SelectedIndex
-            Case ComboBox55.Name
-                Plot.Legend.VLabColorSource = ComboBox55.SelectedIndex
-            Case ComboBox27.Name
-                Plot.Legend.VLabWidthSource = ComboBox27.SelectedIndex
+            Case GetMethodComboBox().Name
+                Plot.ConnLine.Option1 = GetMethodComboBox().SelectedIndex
+            Case GetComboBox55().Name
+                Plot.Legend.VLabColorSource = GetComboBox55().SelectedIndex
+            Case ReadComboBox27().Name
+                Plot.Legend.VLabWidthSource = ReadComboBox27().SelectedIndex
                 ' A width source of 0 disables the width panel, and any other source enables it.
                 If Plot.Legend.VLabWidthSource = 0 Then
-                    Panel21.Enabled = False
+                    ReadPanel21().Enabled = False
                 Else
-                    Panel21.Enabled = True
+                    ReadPanel21().Enabled = True
                 End If
-            Case ComboBox6.Name
-                Plot.Legend.SLabColorSource = ComboBox6.SelectedIndex
-            Case ComboBox9.Name
-                Plot.Legend.ActiveOnlyIfMultiGroups = ComboBox9.SelectedIndex
-            Case LegendComboBox6.Name
+            Case GetComboBox6().Name
+                Plot.Legend.SLabColorSource = GetComboBox6().SelectedIndex
+            Case GetComboBox9().Name
+                Plot.Legend.ActiveOnlyIfMultiGroups = GetComboBox9().SelectedIndex
+            Case GetLegendComboBox6().Name
                 ' The list's SelectedIndex is zero-based, and one is added before looking up
                 ' GroupIndexes. For example, the third item (index 2) reads GroupIndexes(3). With
                 ' nothing selected, GroupIndexes(0) is read.
                 nIndex = GetCheckedListBox01().SelectedIndex + 1
                 nI = GroupIndexes(nIndex)
                 With Plot.Legend.TLab(nI)
-                    .ShowSymbols = LegendComboBox6.SelectedIndex
+                    .ShowSymbols = GetLegendComboBox6().SelectedIndex
                 End With
-            Case LegendComboBox7.Name
+            Case GetLegendComboBox7().Name
                 nIndex = GetCheckedListBox01().SelectedIndex + 1
                 nI = GroupIndexes(nIndex)
                 With Plot.Legend.TLab(nI)
-                    .LabelOrder = LegendComboBox7.SelectedIndex
+                    .LabelOrder = GetLegendComboBox7().SelectedIndex
                 End With
-            Case ComboBoxNc9.Name
-                Plot.Legend.EntryDirection = ComboBoxNc9.SelectedIndex
-            Case LegendComboBox8.Name
-                Plot.Legend.NumColumns = LegendComboBox8.SelectedIndex
+            Case GetComboBoxNc9().Name
+                Plot.Legend.EntryDirection = GetComboBoxNc9().SelectedIndex
+            Case GetLegendComboBox8().Name
+                Plot.Legend.NumColumns = GetLegendComboBox8().SelectedIndex
 
-            Case ComboBox32.Name
-                Plot.Legend.TLabColorSource = ComboBox32.SelectedIndex
-            Case ComboBox22.Name
-                Plot.Legend.TLabWidthSource = ComboBox22.SelectedIndex
+            Case GetComboBox32().Name
+                Plot.Legend.TLabColorSource = GetComboBox32().SelectedIndex
+            Case GetComboBox22().Name
+                Plot.Legend.TLabWidthSource = GetComboBox22().SelectedIndex
                 If Plot.Legend.TLabWidthSource = 0 Then
-                    Panel52.Enabled = False
+                    GetPanel52().Enabled = False
                 Else
-                    Panel52.Enabled = True
+                    GetPanel52().Enabled = True
                 End If
 
-            Case ComboBox1.Name
-                Plot.Legend.GLabColorSource = ComboBox1.SelectedIndex
-            Case LegendComboBox2.Name
-                Plot.Legend.GLabUseActualSymSize = LegendComboBox2.SelectedIndex
-            Case LegendComboBox3.Name
-                Plot.Legend.GLabSymDisplayType = LegendComboBox3.SelectedIndex
-            Case LegendComboBox5.Name
-                Plot.Legend.SLabUseActualSymSize = LegendComboBox5.SelectedIndex
-            Case LegendComboBox4.Name
-                Plot.Legend.SLabDisplayAsSquares = LegendComboBox4.SelectedIndex
-            Case ComboBoxNc1.Name
-                Plot.Legend.VertSpacingType = ComboBoxNc1.SelectedIndex
+            Case GetComboBox1().Name
+                Plot.Legend.GLabColorSource = GetComboBox1().SelectedIndex
+            Case GetLegendComboBox2().Name
+                Plot.Legend.GLabUseActualSymSize = GetLegendComboBox2().SelectedIndex
+            Case GetLegendComboBox3().Name
+                Plot.Legend.GLabSymDisplayType = GetLegendComboBox3().SelectedIndex
+            Case GetLegendComboBox5().Name
+                Plot.Legend.SLabUseActualSymSize = GetLegendComboBox5().SelectedIndex
+            Case GetLegendComboBox4().Name
+                Plot.Legend.SLabDisplayAsSquares = GetLegendComboBox4().SelectedIndex
+            Case GetComboBoxNc1().Name
+                Plot.Legend.VertSpacingType = GetComboBoxNc1().SelectedIndex
 
 
             Case ComboBox2().Name
@@ -210,24 +210,24 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 
             Case ComboBox1().Name
                 ApplyAxisScale(0)
-            Case ComboBox08.Name
+            Case GetComboBox08().Name
                 ' Axes 0 and 1 share a log base and format in the same way as axes 2 and 3.
                 With Plot.Axis(0)
-                    .LogBaseId = ComboBox08.SelectedIndex
+                    .LogBaseId = GetComboBox08().SelectedIndex
                     Plot.Axis(1).LogBaseId = Plot.Axis(0).LogBaseId
                 End With
 
 
-            Case ComboBox09.Name
+            Case GetComboBox09().Name
                 With Plot.Axis(0)
-                    .LogFormat = ComboBox09.SelectedIndex
+                    .LogFormat = GetComboBox09().SelectedIndex
                     Plot.Axis(1).LogFormat = Plot.Axis(0).LogFormat
                 End With
 
-            Case ComboBox05.Name
+            Case GetComboBox05().Name
                 ApplyAxisScale(1)
-            Case ComboBox1.Name
-                Plot.DataLabelPosition = ComboBox1.SelectedIndex
+            Case get_ComboBox1().Name
+                Plot.DataLabelPosition = get_ComboBox1().SelectedIndex
 		End Select
 
 		' This runs after every handled change, and also for a combo whose name matches no case.

@@ -33,45 +33,45 @@ Partial Public Class DemingRegPlotFrm
       End If
       With Plot.Legend.GLab(PlotCount)
          If .CustomFont = 0 Then
-            CheckBox22.Checked = False
+            GetCheckBox22().Checked = False
          Else
-            CheckBox22.Checked = True
+            GetCheckBox22().Checked = True
          End If
          If .CustomLabel = 0 Then
-            CheckBox14.Checked = False
+            GetCheckBox14().Checked = False
          Else
-            CheckBox14.Checked = True
+            GetCheckBox14().Checked = True
          End If
          If .CustomLayout = 0 Then
-            CheckBox3.Checked = False
+            GetCheckBox3().Checked = False
          Else
-            CheckBox3.Checked = True
+            GetCheckBox3().Checked = True
          End If
          If .CustomTitle = 0 Then
-            CheckBox082.Checked = False
+            GetCheckBox082().Checked = False
          Else
-            CheckBox082.Checked = True
+            GetCheckBox082().Checked = True
          End If
          If .CustomSize = 0 Then
-            CheckBoxNc1.Checked = False
+            GetCheckBoxNc1().Checked = False
          Else
-            CheckBoxNc1.Checked = True
+            GetCheckBoxNc1().Checked = True
          End If
 
          If .NewColumn = 0 Then
-            CheckBoxNc6.Checked = False
+            GetCheckBoxNc6().Checked = False
          Else
-            CheckBoxNc6.Checked = True
+            GetCheckBoxNc6().Checked = True
          End If
          If .ShowVertSpace = 0 Then
-            CheckBox042.Checked = False
+            GetCheckBox042().Checked = False
          Else
-            CheckBox042.Checked = True
+            GetCheckBox042().Checked = True
          End If
-         TextBox10.Text = .TxT.Text
-         TextBox01.Text = .Title.Text
-         SpinBox35.Value = CDec(.SymbolSize)
-         SpinBox01.Value = CDec(.VerticalSpace)
+         GetTextBox10().Text = .TxT.Text
+         GetTextBox01().Text = .Title.Text
+         GetSpinBox35().Value = CDec(.SymbolSize)
+         GetSpinBox01().Value = CDec(.VerticalSpace)
       End With
    End Sub
    Private Sub OnLineSelectionChanged(ByVal Sender As System.Object, ByVal e As System.EventArgs)
@@ -89,13 +89,13 @@ Partial Public Class DemingRegPlotFrm
          GetPanel8().Enabled = True
       End If
       With Plot.Line(Lineno)
-         TextBox4.Text = .X1
-         TextBox2.Text = .X2
-         TextBox3.Text = .Y1
-         TextBox1.Text = .Y2
+         GetTextBox4().Text = .X1
+         GetTextBox2().Text = .X2
+         GetTextBox3().Text = .Y1
+         GetTextBox1().Text = .Y2
          Dim LineButton As RenlevoControls.SplitButton = GetSplitButton12()
          PlotRenderer3.DrawLinePreview(0, LineButton, .Line)
-         SplitButton13 = LineButton
+         SetSplitButton13(LineButton)
       End With
    End Sub
    Private Sub OnCommentSelectionChanged(ByVal Sender As System.Object, ByVal e As System.EventArgs)
@@ -113,11 +113,11 @@ Partial Public Class DemingRegPlotFrm
             GetTextBox5().Text = .Text
             ' Position, rotation and shift are stored per layout type, so only the values for the
             ' current LayType are shown.
-            TextBox7.Text = .LocationV(.LayType)
-            TextBox6.Text = .LocationH(.LayType)
-            SpinBox12.Value = CDec(.Rotation(.LayType))
-            SpinBox2.Value = CDec(.ShiftV(.LayType))
-            SpinBox3.Value = CDec(.ShiftH(.LayType))
+            GetTextBox7().Text = .LocationV(.LayType)
+            GetTextBox6().Text = .LocationH(.LayType)
+            GetSpinBox12().Value = CDec(.Rotation(.LayType))
+            GetSpinBox2().Value = CDec(.ShiftV(.LayType))
+            GetSpinBox3().Value = CDec(.ShiftH(.LayType))
 
             ShowMInfo()
          End With
@@ -166,7 +166,7 @@ Partial Public Class DemingRegPlotFrm
          ' ninfo(0). The combo is refilled here, before its Text is set from the label further
          ' down.
          ChartHelpers.FillComboFromDelimited(TextOptions, ninfo(position - 1))
-         ComboBox42 = CType(TextOptions, RenlevoControls.ComboBoxNC)
+         SetComboBox42(CType(TextOptions, RenlevoControls.ComboBoxNC))
          With Plot.Legend.TLab(position)
             If Not GroupOn Then
                .Show = 0
@@ -178,54 +178,54 @@ Partial Public Class DemingRegPlotFrm
                GetPanel072().Enabled = True
             End If
             If .ShowByGroups = 0 Then
-               CheckBox43.Checked = False
+               ReadCheckBox43().Checked = False
             Else
-               CheckBox43.Checked = True
+               ReadCheckBox43().Checked = True
             End If
             If .CustomFont = 0 Then
-               CheckBox210.Checked = False
+               GetCheckBox210().Checked = False
             Else
-               CheckBox210.Checked = True
+               GetCheckBox210().Checked = True
             End If
 
             If .CustomLayout = 0 Then
-               CheckBox111.Checked = False
+               GetCheckBox111().Checked = False
             Else
-               CheckBox111.Checked = True
+               GetCheckBox111().Checked = True
             End If
             If .CustomTitle = 0 Then
-               CheckBox092.Checked = False
+               GetCheckBox092().Checked = False
             Else
-               CheckBox092.Checked = True
+               GetCheckBox092().Checked = True
             End If
             If .CustomWidth = 0 Then
-               CheckBox42.Checked = False
+               GetCheckBox42().Checked = False
             Else
-               CheckBox42.Checked = True
+               GetCheckBox42().Checked = True
             End If
             If .CustomLength = 0 Then
-               CheckBox34.Checked = False
+               GetCheckBox34().Checked = False
             Else
-               CheckBox34.Checked = True
+               GetCheckBox34().Checked = True
             End If
-            ComboBoxNC6.SelectedIndex = .ShowSymbols
-            ComboBoxNC7.SelectedIndex = .LabelOrder
-            TextBoxNc1.Text = .CombiningText
+            GetComboBoxNc6().SelectedIndex = .ShowSymbols
+            GetComboBoxNc7().SelectedIndex = .LabelOrder
+            GetTextBoxNc1().Text = .CombiningText
             If .NewColumn = 0 Then
-               CheckBox033.Checked = False
+               GetCheckBox033().Checked = False
             Else
-               CheckBox033.Checked = True
+               GetCheckBox033().Checked = True
             End If
             If .ShowVertSpace = 0 Then
-               CheckBox052.Checked = False
+               GetCheckBox052().Checked = False
             Else
-               CheckBox052.Checked = True
+               GetCheckBox052().Checked = True
             End If
-            TextBox02.Text = .Title.Text
+            GetTextBox02().Text = .Title.Text
             GetComboBox44().Text = .TxT.Text
-            SpinBox24.Value = CDec(.Width)
-            SpinBox32.Value = CDec(.Length)
-            SpinBox02.Value = CDec(.VerticalSpace)
+            GetSpinBox24().Value = CDec(.Width)
+            GetSpinBox32().Value = CDec(.Length)
+            GetSpinBox02().Value = CDec(.VerticalSpace)
             ShowMInfo()
          End With
       End If
@@ -249,45 +249,45 @@ Partial Public Class DemingRegPlotFrm
                ReadPanel05().Enabled = True
             End If
             If .CustomFont = 0 Then
-               CheckBox18.Checked = False
+               ReadCheckBox18().Checked = False
             Else
-               CheckBox18.Checked = True
+               ReadCheckBox18().Checked = True
             End If
             If .CustomLayout = 0 Then
-               CheckBox17.Checked = False
+               ReadCheckBox17().Checked = False
             Else
-               CheckBox17.Checked = True
+               ReadCheckBox17().Checked = True
             End If
             If .CustomTitle = 0 Then
-               CheckBox10.Checked = False
+               GetCheckBox10().Checked = False
             Else
-               CheckBox10.Checked = True
+               GetCheckBox10().Checked = True
             End If
             If .CustomWidth = 0 Then
-               CheckBox16.Checked = False
+               ReadCheckBox16().Checked = False
             Else
-               CheckBox16.Checked = True
+               ReadCheckBox16().Checked = True
             End If
             If .CustomLength = 0 Then
-               CheckBox15.Checked = False
+               ReadCheckBox15().Checked = False
             Else
-               CheckBox15.Checked = True
+               ReadCheckBox15().Checked = True
             End If
             If .NewColumn = 0 Then
-               CheckBoxNc2.Checked = False
+               GetCheckBoxNc2().Checked = False
             Else
-               CheckBoxNc2.Checked = True
+               GetCheckBoxNc2().Checked = True
             End If
             If .ShowVertSpace = 0 Then
-               CheckBox062.Checked = False
+               GetCheckBox062().Checked = False
             Else
-               CheckBox062.Checked = True
+               GetCheckBox062().Checked = True
             End If
-            TextBox41.Text = .TxT.Text
-            TextBox03.Text = .Title.Text
-            SpinBox09.Value = CDec(.Width)
-            SpinBox07.Value = CDec(.Length)
-            SpinBox03.Value = CDec(.VerticalSpace)
+            ReadTextBox41().Text = .TxT.Text
+            GetTextBox03().Text = .Title.Text
+            ReadSpinBox09().Value = CDec(.Width)
+            ReadSpinBox07().Value = CDec(.Length)
+            GetSpinBox03().Value = CDec(.VerticalSpace)
          End With
       End If
    End Sub
@@ -310,28 +310,28 @@ Partial Public Class DemingRegPlotFrm
                ReadPanel30().Enabled = True
             End If
             If .CustomFont = 0 Then
-               CheckBox37.Checked = False
+               ReadCheckBox37().Checked = False
             Else
-               CheckBox37.Checked = True
+               ReadCheckBox37().Checked = True
             End If
             If .CustomLayout = 0 Then
-               CheckBox36.Checked = False
+               ReadCheckBox36().Checked = False
             Else
-               CheckBox36.Checked = True
+               ReadCheckBox36().Checked = True
             End If
             If .CustomTitle = 0 Then
-               CheckBox11.Checked = False
+               GetCheckBox11().Checked = False
             Else
-               CheckBox11.Checked = True
+               GetCheckBox11().Checked = True
             End If
             If .CustomSize = 0 Then
-               CheckBoxNc5.Checked = False
+               GetCheckBoxNc5().Checked = False
             Else
-               CheckBoxNc5.Checked = True
+               GetCheckBoxNc5().Checked = True
             End If
 
-            TextBox42.Text = .TxT.Text
-            TextBox04.Text = .Title.Text
+            ReadTextBox42().Text = .TxT.Text
+            GetTextBox04().Text = .Title.Text
             If .SymbolSize > 0 Then
                GetSpinBoxNc9().Value = CDec(.SymbolSize)
             Else
@@ -341,16 +341,16 @@ Partial Public Class DemingRegPlotFrm
                GetSpinBoxNc9().Value = CDec(.SymbolSize)
             End If
             If .NewColumn = 0 Then
-               CheckBoxNc3.Checked = False
+               GetCheckBoxNc3().Checked = False
             Else
-               CheckBoxNc3.Checked = True
+               GetCheckBoxNc3().Checked = True
             End If
             If .ShowVertSpace = 0 Then
-               CheckBox07.Checked = False
+               GetCheckBox07().Checked = False
             Else
-               CheckBox07.Checked = True
+               GetCheckBox07().Checked = True
             End If
-            SpinBox04.Value = CDec(.VerticalSpace)
+            GetSpinBox04().Value = CDec(.VerticalSpace)
             ' While _flagD is set, the options display is not refreshed.
             If Not _flagD Then DisplayOptions()
          End With
@@ -368,8 +368,8 @@ Partial Public Class DemingRegPlotFrm
          Else
             GetPanel42().Enabled = True
          End If
-         TextBox9.Text = .LocationX
-         TextBox8.Text = .LocationY
+         GetTextBox9().Text = .LocationX
+         GetTextBox8().Text = .LocationY
          PlotFormFactory.DrawSymbolImage(3, Plot.ExtraSymbols.Group(EXpos), GetSplitButton22().Image)
       End With
    End Sub
@@ -386,9 +386,9 @@ Partial Public Class DemingRegPlotFrm
       DRPlotd = CType(e.Argument(0), PlotTypes.DRPlotType).Clone
       DRPlotIn = CType(e.Argument(1), PlotTypes.DRPlotInType).Clone
 
-      Dim Worker As BackgroundWorker = BackgroundWorker1
+      Dim Worker As BackgroundWorker = GetBackgroundWorker1()
       PlotTypes.DrawPlot(DRPlotIn, DRPlotd, Worker)
-      BackgroundWorker2 = Worker
+      SetBackgroundWorker2(Worker)
    End Sub
 
 
@@ -400,9 +400,9 @@ Partial Public Class DemingRegPlotFrm
             ' The preview is not reloaded while the form is minimized or while events are off. The
             ' count of finished draws still goes up.
             If Me.WindowState <> FormWindowState.Minimized Then
-               Dim Pic As PictureBox = PictureBox1
+               Dim Pic As PictureBox = GetPictureBox1()
                ChartHelpers.LoadImageFile(_plotInput.SPL.MetaFileName, Pic)
-               PictureBox2 = CType(Pic, RenlevoControls.PictureBoxNC)
+               SetPictureBox2(CType(Pic, RenlevoControls.PictureBoxNC))
             End If
          End If
          ' Counts only draws that were not cancelled.

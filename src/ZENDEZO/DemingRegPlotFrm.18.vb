@@ -77,9 +77,9 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 
 
         If _axis0MinorActive = 0 Then
-            Button153.Enabled = False
+            GetButton153.Enabled = False
         Else
-            Button153.Enabled = True
+            GetButton153.Enabled = True
 
         End If
 

@@ -138,31 +138,31 @@ Partial Public NotInheritable Class PieChartFrm
 
     Private Sub SyncLegendRadioButtons()
         If _isLoaded = False Then
-            AddHandler RadioButtonThirteenth.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler RadioButtonTwelfth.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler RadioButtonEleventh.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler RadioButtonFourth.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler RadioButtonFirst.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler RadioButtonTwentyFirst.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler RadioButtonTwentieth.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler RadioButtonSeventh.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler RadioButtonThird.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler RadioButtonNineteenth.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler RadioButtonEighteenth.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler RadioButtonSeventeenth.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler RadioButtonSixth.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler RadioButtonSecond.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler RadioButtonSixteenth.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler RadioButtonFifteenth.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler RadioButtonFourteenth.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler RadioButtonFifth.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler RadioButtonTenth.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler RadioButtonNinth.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler RadioButtonEighth.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler RadioButton4.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler RadioButton3.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler RadioButton2.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler RadioButton1.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetRadioButtonThirteenth().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetRadioButtonTwelfth().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetRadioButtonEleventh().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetRadioButtonFourth().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetRadioButtonFirst().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetRadioButtonTwentyFirst().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetRadioButtonTwentieth().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetRadioButtonSeventh().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetRadioButtonThird().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetRadioButtonNineteenth().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetRadioButtonEighteenth().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetRadioButtonSeventeenth().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetRadioButtonSixth().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetRadioButtonSecond().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetRadioButtonSixteenth().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetRadioButtonFifteenth().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetRadioButtonFourteenth().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetRadioButtonFifth().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetRadioButtonTenth().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetRadioButtonNinth().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetRadioButtonEighth().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetRadioButton4().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetRadioButton3().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetRadioButton2().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GetRadioButton1().CheckedChanged, AddressOf LegendPositionChanged
         End If
 
         ' Inside picks one of two radio sets: 0 uses the first set and 1 the second. Any other
@@ -174,75 +174,75 @@ Partial Public NotInheritable Class PieChartFrm
                 ' Tenth and 6 checks Fourth, so match each case by its number.
                 Select Case _pieChart.Legend.Position
                     Case 0
-                        RadioButtonThirteenth.Checked = True
+                        GetRadioButtonThirteenth().Checked = True
                     Case 1
-                        RadioButtonTwelfth.Checked = True
+                        GetRadioButtonTwelfth().Checked = True
                     Case 2
-                        RadioButtonEleventh.Checked = True
+                        GetRadioButtonEleventh().Checked = True
                     Case 3
-                        RadioButtonTenth.Checked = True
+                        GetRadioButtonTenth().Checked = True
                     Case 4
-                        RadioButtonNinth.Checked = True
+                        GetRadioButtonNinth().Checked = True
                     Case 5
-                        RadioButtonEighth.Checked = True
+                        GetRadioButtonEighth().Checked = True
                     Case 6
-                        RadioButtonFourth.Checked = True
+                        GetRadioButtonFourth().Checked = True
                     Case 7
-                        RadioButtonThird.Checked = True
+                        GetRadioButtonThird().Checked = True
                     Case 8
-                        RadioButtonSecond.Checked = True
+                        GetRadioButtonSecond().Checked = True
                     Case 9
-                        RadioButtonSeventh.Checked = True
+                        GetRadioButtonSeventh().Checked = True
                     Case 10
-                        RadioButtonSixth.Checked = True
+                        GetRadioButtonSixth().Checked = True
                     Case 11
-                        RadioButtonFifth.Checked = True
+                        GetRadioButtonFifth().Checked = True
                     Case 13
-                        RadioButton4.Checked = True
+                        GetRadioButton4().Checked = True
                     Case 14
-                        RadioButton3.Checked = True
+                        GetRadioButton3().Checked = True
                     Case 15
-                        RadioButton2.Checked = True
+                        GetRadioButton2().Checked = True
                     Case 16
-                        RadioButton1.Checked = True
+                        GetRadioButton1().Checked = True
 
                 End Select
             Case 1
                 Select Case _pieChart.Legend.Position
                     Case 0
-                        RadioButtonFirst.Checked = True
+                        GetRadioButtonFirst().Checked = True
                     Case 1
-                        RadioButtonTwentyFirst.Checked = True
+                        GetRadioButtonTwentyFirst().Checked = True
                     Case 2
-                        RadioButtonTwentieth.Checked = True
+                        GetRadioButtonTwentieth().Checked = True
                     Case 3
-                        RadioButtonSixteenth.Checked = True
+                        GetRadioButtonSixteenth().Checked = True
                     Case 4
-                        RadioButtonFifteenth.Checked = True
+                        GetRadioButtonFifteenth().Checked = True
                     Case 5
-                        RadioButtonFourteenth.Checked = True
+                        GetRadioButtonFourteenth().Checked = True
                     Case 7
-                        RadioButtonNineteenth.Checked = True
+                        GetRadioButtonNineteenth().Checked = True
                     Case 12
-                        RadioButtonEighteenth.Checked = True
+                        GetRadioButtonEighteenth().Checked = True
                     Case 10
-                        RadioButtonSeventeenth.Checked = True
+                        GetRadioButtonSeventeenth().Checked = True
                 End Select
         End Select
     End Sub
     Private Sub BindLabelRotationRadios()
         If _isLoaded = False Then
-            AddHandler RadioButton54.CheckedChanged, AddressOf OnLabelRotationChanged
-            AddHandler RadioButton52.CheckedChanged, AddressOf OnLabelRotationChanged
+            AddHandler GetRadioButton54().CheckedChanged, AddressOf OnLabelRotationChanged
+            AddHandler GetRadioButton52().CheckedChanged, AddressOf OnLabelRotationChanged
         End If
 
         ' The rotation type is read from element 1 of GLab only. A value other than 0 or 1 leaves
         ' both radios unchanged.
         Select Case _pieChart.LegendLabelsOut.GLab(1).TxT.CustomRotationType
             Case 0
-                RadioButton54.Checked = True
+                GetRadioButton54().Checked = True
             Case 1
-                RadioButton52.Checked = True
+                GetRadioButton52().Checked = True
         End Select
     End Sub
     Private Sub SetTextBoxText(ByVal index As Integer, ByRef txt As TextBoxNC, ByVal ofVal As String)
@@ -275,30 +275,30 @@ Partial Public NotInheritable Class PieChartFrm
         ' panel is enabled only while the group is shown.
         If chk = False Then
             gr(index).Show = 0
-            Panel3.Enabled = False
+            GetPanel3().Enabled = False
         Else
             gr(index).Show = 1
-            Panel3.Enabled = True
+            GetPanel3().Enabled = True
         End If
 
         ' From here the controls are loaded from the group's stored flags, where a zero flag
         ' leaves the checkbox unchecked.
         If gr(index).CustomFont = 0 Then
-            CheckBoxTwo.Checked = False
+            get_CheckBoxTwo().Checked = False
         Else
-            CheckBoxTwo.Checked = True
+            get_CheckBoxTwo().Checked = True
         End If
 
         If gr(index).CustomLabel = 0 Then
-            CheckBoxOne.Checked = False
+            get_CheckBoxOne().Checked = False
         Else
-            CheckBoxOne.Checked = True
+            get_CheckBoxOne().Checked = True
         End If
 
         If gr(index).CustomLayout = 0 Then
-            CheckBoxThree.Checked = False
+            get_CheckBoxThree().Checked = False
         Else
-            CheckBoxThree.Checked = True
+            get_CheckBoxThree().Checked = True
         End If
 
         If gr(index).CustomTitle = 0 Then
@@ -324,10 +324,10 @@ Partial Public NotInheritable Class PieChartFrm
         Else
             GetCheckBoxNC6().Checked = True
         End If
-        TextBoxSix.Text = gr(index).TxT.Text
-        TextBoxNC26.Text = gr(index).Title.Text
-        SpinBoxThird.Value = gr(index).SymbolSize
-        SpinBoxNC4.Value = gr(index).VerticalSpace
+        get_TextBoxSix().Text = gr(index).TxT.Text
+        GetTextBoxNC26().Text = gr(index).Title.Text
+        GetSpinBoxThird().Value = gr(index).SymbolSize
+        GetSpinBoxNC4().Value = gr(index).VerticalSpace
     End Sub
 End Class
 End Namespace

@@ -4,7 +4,7 @@ Namespace ZENDEZO
     Partial Public NotInheritable Class PieChartFrm
         Inherits Form
 
-        Private Sub PopulateControls()
+        Private Sub InitializeComponent()
             If Not _isLoaded Then
                 AddHandler CheckedListBox18.SelectedIndexChanged, AddressOf SymbolSelectedIndexChanged
                 AddHandler CheckedListBox20.SelectedIndexChanged, AddressOf CommentSelectedIndexChanged

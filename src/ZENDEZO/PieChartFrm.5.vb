@@ -47,153 +47,153 @@ Namespace ZENDEZO
                         Dim Title As String = StringTable.ReadString(313837)
                         Dim Msg As String = ""
                         PlotRenderer3.EditValueGroups(Title, Msg, _pieChart.SliceSize, _dialogMode, 2)
-                    Case Button042.Name
+                    Case GetButton042().Name
                         _currentCode = 101
                         AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47473), _pieChart.Labs.Title1(2), _dialogMode)
-                    Case Button06.Name
+                    Case GetButton06().Name
                         _currentCode = 102
                         AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47510), _pieChart.Labs.Title2(2), _dialogMode)
-                    Case Button052.Name
+                    Case GetButton052().Name
                         _currentCode = 103
                         AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47547), _pieChart.Labs.Title1(3), _dialogMode)
-                    Case Button03.Name
+                    Case GetButton03().Name
                         _currentCode = 104
                         AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47590), _pieChart.Labs.Title2(3), _dialogMode)
-                    Case Button143.Name
+                    Case GetButton143().Name
                         _currentCode = 105
                         AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47633), _pieChart.Labs.Title1(0), _dialogMode)
-                    Case Button123.Name
+                    Case GetButton123().Name
                         _currentCode = 106
                         AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47672), _pieChart.Labs.Title2(0), _dialogMode)
-                    Case Button103.Name
+                    Case GetButton103().Name
                         _currentCode = 107
                         AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47711), _pieChart.Labs.Title1(1), _dialogMode)
-                    Case Button8.Name
+                    Case GetButton8().Name
                         _currentCode = 108
                         AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47752), _pieChart.Labs.Title2(1), _dialogMode)
-                    Case Button02.Name
+                    Case GetButton02().Name
                         _currentCode = 109
                         AxisHelper.EditTextLine(0, 2, StringTable.ReadString(47793), _pieChart.Axis(0).Label, _dialogMode)
-                    Case Button122.Name
+                    Case GetButton122().Name
                         _currentCode = 110
                         AxisHelper.EditTextLine(1, 2, StringTable.ReadString(47838), _pieChart.Axis(1).Label, _dialogMode)
-                    Case Button012.Name
+                    Case GetButton012().Name
                         _currentCode = 111
                         AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47885), _pieChart.Axis(2).Label, _dialogMode)
-                    Case Button102.Name
+                    Case GetButton102().Name
                         _currentCode = 112
                         AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47928), _pieChart.Axis(3).Label, _dialogMode)
-                    Case Button07.Name
+                    Case GetButton07().Name
                         _currentCode = 113
                         AxisHelper.EditTextLine(0, 13, StringTable.ReadString(47977), _pieChart.Axis(0).Ref.Label, _dialogMode)
-                    Case Button14.Name
+                    Case GetButton14().Name
                         _currentCode = 114
                         AxisHelper.EditTextLine(1, 13, StringTable.ReadString(48032), _pieChart.Axis(1).Ref.Label, _dialogMode)
-                    Case Button22.Name
+                    Case GetButton22().Name
                         _currentCode = 115
                         AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48089), _pieChart.Axis(2).Ref.Label, _dialogMode)
-                    Case Button083.Name
+                    Case GetButton083().Name
                         _currentCode = 116
                         AxisHelper.EditTextLine(3, 3, StringTable.ReadString(48142), _pieChart.Axis(3).Ref.Label, _dialogMode)
-                    Case Button09.Name
+                    Case GetButton09().Name
                         _currentCode = 117
                         AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48201), _pieChart.Legend.Label, _dialogMode)
-                    Case Button1.Name
+                    Case GetButton1().Name
                         _currentCode = 118
                         AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48244), _pieChart.Legend.Label2, _dialogMode)
                     ' Get, edit, set pattern: the button is fetched through its getter, passed to
                     ' the editor, then written back through a setter. DirectCast throws if the
                     ' stored control is not a ButtonNC.
-                    Case Button032.Name
+                    Case GetButton032().Name
                         _currentCode = 1
-                        Btn = Button032
+                        Btn = GetButton032()
                         AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title1(2), StringTable.ReadString(48287), _dialogMode)
-                        Button032 = DirectCast(Btn, ButtonNC)
-                    Case Button05.Name
+                        SetButton032(DirectCast(Btn, ButtonNC))
+                    Case GetButton05().Name
                         _currentCode = 2
-                        Btn = Button05
+                        Btn = GetButton05()
                         AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title2(2), StringTable.ReadString(48354), _dialogMode)
-                        Button052 = DirectCast(Btn, ButtonNC)
-                    Case Button062.Name
+                        SetButton052(DirectCast(Btn, ButtonNC))
+                    Case GetButton062().Name
                         _currentCode = 3
-                        Btn = Button062
+                        Btn = GetButton062()
                         AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title1(3), StringTable.ReadString(48421), _dialogMode)
-                        Button062 = DirectCast(Btn, ButtonNC)
-                    Case Button04.Name
+                        SetButton062(DirectCast(Btn, ButtonNC))
+                    Case GetButton04().Name
                         _currentCode = 4
-                        Btn = Button04
+                        Btn = GetButton04()
                         AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title2(3), StringTable.ReadString(48494), _dialogMode)
-                        Button042 = DirectCast(Btn, ButtonNC)
-                    Case Button152.Name
+                        SetButton042(DirectCast(Btn, ButtonNC))
+                    Case GetButton152().Name
                         _currentCode = 5
-                        Btn = Button152
+                        Btn = GetButton152()
                         AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title1(0), StringTable.ReadString(48567), _dialogMode)
-                        Button152 = DirectCast(Btn, ButtonNC)
-                    Case Button133.Name
+                        SetButton152(DirectCast(Btn, ButtonNC))
+                    Case GetButton133().Name
                         _currentCode = 6
-                        Btn = Button133
+                        Btn = GetButton133()
                         AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title2(0), StringTable.ReadString(48636), _dialogMode)
-                        Button132 = DirectCast(Btn, ButtonNC)
-                    Case Button11.Name
+                        SetButton132(DirectCast(Btn, ButtonNC))
+                    Case GetButton11().Name
                         _currentCode = 7
-                        Btn = Button11
+                        Btn = GetButton11()
                         AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title1(1), StringTable.ReadString(48705), _dialogMode)
-                        Button113 = DirectCast(Btn, ButtonNC)
-                    Case Button9.Name
+                        SetButton113(DirectCast(Btn, ButtonNC))
+                    Case GetButton9().Name
                         _currentCode = 8
-                        Btn = Button9
+                        Btn = GetButton9()
                         AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title2(1), StringTable.ReadString(48776), _dialogMode)
-                        Button9 = DirectCast(Btn, ButtonNC)
-                    Case Button022.Name
+                        SetButton9(DirectCast(Btn, ButtonNC))
+                    Case GetButton022().Name
                         _currentCode = 9
-                        Btn = Button022
+                        Btn = GetButton022()
                         AxisHelper.EditTextButton(Btn, _pieChart.Legend.Label, StringTable.ReadString(48847), _dialogMode)
-                        Button022 = DirectCast(Btn, ButtonNC)
-                    Case Button2.Name
+                        SetButton022(DirectCast(Btn, ButtonNC))
+                    Case GetButton2().Name
                         _currentCode = 34
-                        Btn = Button2
+                        Btn = GetButton2()
                         AxisHelper.EditTextButton(Btn, _pieChart.Legend.Label2, StringTable.ReadString(48910), _dialogMode)
-                        Button2 = DirectCast(Btn, ButtonNC)
-                    Case Button13.Name
+                        SetButton2(DirectCast(Btn, ButtonNC))
+                    Case GetButton13().Name
                         _currentCode = 10
-                        Btn = Button13
+                        Btn = GetButton13()
                         AxisHelper.EditTextButton(Btn, _pieChart.Axis(0).Ref.Label, StringTable.ReadString(48973), _dialogMode)
-                        Button133 = DirectCast(Btn, ButtonNC)
-                    Case Button15.Name
+                        SetButton133(DirectCast(Btn, ButtonNC))
+                    Case GetButton15().Name
                         _currentCode = 11
-                        Btn = Button15
+                        Btn = GetButton15()
                         AxisHelper.EditTextButton(Btn, _pieChart.Axis(1).Ref.Label, StringTable.ReadString(49048), _dialogMode)
-                        Button1 = DirectCast(Btn, ButtonNC)
-                    Case Button3.Name
+                        SetButton1(DirectCast(Btn, ButtonNC))
+                    Case GetButton3().Name
                         _currentCode = 12
-                        Btn = Button3
+                        Btn = GetButton3()
                         AxisHelper.EditTextButton(Btn, _pieChart.Axis(2).Ref.Label, StringTable.ReadString(49125), _dialogMode)
-                        Button3 = DirectCast(Btn, ButtonNC)
-                    Case Button142.Name
+                        SetButton3(DirectCast(Btn, ButtonNC))
+                    Case GetButton142().Name
                         _currentCode = 13
-                        Btn = Button142
+                        Btn = GetButton142()
                         AxisHelper.EditTextButton(Btn, _pieChart.Axis(3).Ref.Label, StringTable.ReadString(49198), _dialogMode)
-                        Button143 = DirectCast(Btn, ButtonNC)
-                    Case Button072.Name
+                        SetButton143(DirectCast(Btn, ButtonNC))
+                    Case GetButton072().Name
                         _currentCode = 14
-                        Btn = Button072
+                        Btn = GetButton072()
                         AxisHelper.EditTextButton(Btn, _pieChart.Axis(0).Label, StringTable.ReadString(49277), _dialogMode)
-                        Button07 = DirectCast(Btn, ButtonNC)
-                    Case Button132.Name
+                        SetButton07(DirectCast(Btn, ButtonNC))
+                    Case GetButton132().Name
                         _currentCode = 15
-                        Btn = Button132
+                        Btn = GetButton132()
                         AxisHelper.EditTextButton(Btn, _pieChart.Axis(1).Label, StringTable.ReadString(49352), _dialogMode)
-                        Button13 = DirectCast(Btn, ButtonNC)
-                    Case Button08.Name
+                        SetButton13(DirectCast(Btn, ButtonNC))
+                    Case GetButton08().Name
                         _currentCode = 16
-                        Btn = Button08
+                        Btn = GetButton08()
                         AxisHelper.EditTextButton(Btn, _pieChart.Axis(2).Label, StringTable.ReadString(49429), _dialogMode)
-                        Button082 = DirectCast(Btn, ButtonNC)
-                    Case Button112.Name
+                        SetButton082(DirectCast(Btn, ButtonNC))
+                    Case GetButton112().Name
                         _currentCode = 17
-                        Btn = Button112
+                        Btn = GetButton112()
                         AxisHelper.EditTextButton(Btn, _pieChart.Axis(3).Label, StringTable.ReadString(49502), _dialogMode)
-                        Button11 = DirectCast(Btn, ButtonNC)
+                        SetButton11(DirectCast(Btn, ButtonNC))
                     ' ButtonFive is a field and is edited in place, so it has no setter
                     ' write-back.
                     Case ButtonFive.Name
@@ -201,21 +201,21 @@ Namespace ZENDEZO
                         AxisHelper.EditTextButton(ButtonFive, _pieChart.Legend.GLab(0).TxT, StringTable.ReadString(49581), _dialogMode)
                     ' Index 0 of each pie label list (outside labels, values, percents) holds the
                     ' entry edited by these three buttons.
-                    Case ButtonSlot52.Name
+                    Case GetButtonSlot52().Name
                         _currentCode = 818
-                        Btn = ButtonSlot52
+                        Btn = GetButtonSlot52()
                         AxisHelper.EditPieLabel(Btn, _pieChart.LegendLabelsOut.GLab(0).TxT, StringTable.ReadString(313888), _dialogMode)
-                        ButtonSlot52 = DirectCast(Btn, ButtonNC)
-                    Case Button48.Name
+                        SetButtonSlot52(DirectCast(Btn, ButtonNC))
+                    Case GetButton48().Name
                         _currentCode = 819
-                        Btn = Button48
+                        Btn = GetButton48()
                         AxisHelper.EditPieLabel(Btn, _pieChart.LegendLabelsValues.GLab(0).TxT, StringTable.ReadString(313955), _dialogMode)
-                        Button49 = DirectCast(Btn, ButtonNC)
-                    Case Button72.Name
+                        SetButton49(DirectCast(Btn, ButtonNC))
+                    Case GetButton72().Name
                         _currentCode = 820
-                        Btn = Button72
+                        Btn = GetButton72()
                         AxisHelper.EditPieLabel(Btn, _pieChart.LegendLabelsPercents.GLab(0).TxT, StringTable.ReadString(298149), _dialogMode)
-                        Button73 = DirectCast(Btn, ButtonNC)
+                        SetButton73(DirectCast(Btn, ButtonNC))
                     Case ButtonSeven.Name
                         _currentCode = 19
                         AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), _pieChart.Legend.GLab(0).TxT, _dialogMode)
@@ -226,12 +226,12 @@ Namespace ZENDEZO
                         ' to a group number; for example, the third row gives GroupOrder(3).
                         Dim GroupPos As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12().SelectedIndex + 1)
                         AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & GroupPos.ToString() & StringTable.ReadString(49740), _pieChart.Legend.GLab(GroupPos).TxT, _dialogMode)
-                    Case ButtonMain.Name
+                    Case GetButtonMain().Name
                         _currentCode = 21
                         Dim GroupPos As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12().SelectedIndex + 1)
-                        Btn = ButtonMain
+                        Btn = GetButtonMain()
                         AxisHelper.EditTextButton(Btn, _pieChart.Legend.GLab(GroupPos).TxT, StringTable.ReadString(49713) & GroupPos.ToString() & StringTable.ReadString(49767), _dialogMode)
-                        ButtonMain = DirectCast(Btn, ButtonNC)
+                        SetButtonMain(DirectCast(Btn, ButtonNC))
                     Case GetButton6().Name
                         _currentCode = 821
                         ' The label list mixes three label kinds. ResolveLegendLabel turns the
@@ -243,92 +243,92 @@ Namespace ZENDEZO
                             Case Enums._CustomLabelType.Label
                                 Btn = GetButton6()
                                 AxisHelper.EditPieLabel(Btn, _pieChart.LegendLabelsOut.GLab(TPos).TxT, StringTable.ReadString(314022) & TPos.ToString() & StringTable.ReadString(49767), _dialogMode)
-                                Button72 = DirectCast(Btn, ButtonNC)
+                                SetButton72(DirectCast(Btn, ButtonNC))
                             Case Enums._CustomLabelType.Value
                                 Btn = GetButton6()
                                 AxisHelper.EditPieLabel(Btn, _pieChart.LegendLabelsValues.GLab(TPos).TxT, StringTable.ReadString(314022) & TPos.ToString() & StringTable.ReadString(314035), _dialogMode)
-                                Button72 = DirectCast(Btn, ButtonNC)
+                                SetButton72(DirectCast(Btn, ButtonNC))
                             Case Enums._CustomLabelType.Percent
                                 Btn = GetButton6()
                                 AxisHelper.EditPieLabel(Btn, _pieChart.LegendLabelsPercents.GLab(TPos).TxT, StringTable.ReadString(314022) & TPos.ToString() & StringTable.ReadString(314092), _dialogMode)
-                                Button72 = DirectCast(Btn, ButtonNC)
+                                SetButton72(DirectCast(Btn, ButtonNC))
                             Case Else
                         End Select
-                    Case ButtonNC32.Name
+                    Case GetButtonNC32().Name
                         _currentCode = 35
                         Dim GroupPos As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12().SelectedIndex + 1)
-                        Btn = ButtonNC32
+                        Btn = GetButtonNC32()
                         AxisHelper.EditTextButton(Btn, _pieChart.Legend.GLab(GroupPos).Title, StringTable.ReadString(50322), _dialogMode)
-                        ButtonNC33 = DirectCast(Btn, ButtonNC)
-                    Case ButtonNC30.Name
+                        SetButtonNC33(DirectCast(Btn, ButtonNC))
+                    Case GetButtonNC30().Name
                         _currentCode = 36
                         Dim GroupPos As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12().SelectedIndex + 1)
                         AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & GroupPos.ToString() & StringTable.ReadString(50403), _pieChart.Legend.GLab(GroupPos).Title, _dialogMode)
-                    Case Button113.Name
+                    Case GetButton113().Name
                         _currentCode = 201
-                        Btn = Button113
+                        Btn = GetButton113()
                         AxisHelper.EditTickmark(0, Btn, _pieChart.Axis(0).Line, _pieChart.Axis(0).TickMajor, StringTable.ReadString(50646), 0, _dialogMode)
-                        Button112 = DirectCast(Btn, ButtonNC)
-                    Case Button12.Name
+                        SetButton112(DirectCast(Btn, ButtonNC))
+                    Case GetButton12().Name
                         _currentCode = 202
-                        Btn = Button12
+                        Btn = GetButton12()
                         AxisHelper.EditTickmark(0, Btn, _pieChart.Axis(0).Line, _pieChart.Axis(0).TickMinor, StringTable.ReadString(50695), 0, _dialogMode)
-                        Button122 = DirectCast(Btn, ButtonNC)
-                    Case Button5.Name
+                        SetButton122(DirectCast(Btn, ButtonNC))
+                    Case GetButton5().Name
                         _currentCode = 203
-                        Btn = Button5
+                        Btn = GetButton5()
                         AxisHelper.EditTickmark(0, Btn, _pieChart.Axis(1).Line, _pieChart.Axis(1).TickMajor, StringTable.ReadString(50744), 0, _dialogMode)
-                        Button5 = DirectCast(Btn, ButtonNC)
-                    Case Button4.Name
+                        SetButton5(DirectCast(Btn, ButtonNC))
+                    Case GetButton4().Name
                         _currentCode = 204
-                        Btn = Button4
+                        Btn = GetButton4()
                         AxisHelper.EditTickmark(0, Btn, _pieChart.Axis(1).Line, _pieChart.Axis(1).TickMinor, StringTable.ReadString(50795), 0, _dialogMode)
-                        Button4 = DirectCast(Btn, ButtonNC)
-                    Case Button10.Name
+                        SetButton4(DirectCast(Btn, ButtonNC))
+                    Case GetButton10().Name
                         _currentCode = 205
-                        Btn = Button10
+                        Btn = GetButton10()
                         AxisHelper.EditTickmark(0, Btn, _pieChart.Axis(2).Line, _pieChart.Axis(2).TickMajor, StringTable.ReadString(50846), 1, _dialogMode)
-                        Button10 = DirectCast(Btn, ButtonNC)
-                    Case Button093.Name
+                        SetButton10(DirectCast(Btn, ButtonNC))
+                    Case GetButton093().Name
                         _currentCode = 206
-                        Btn = Button093
+                        Btn = GetButton093()
                         AxisHelper.EditTickmark(0, Btn, _pieChart.Axis(2).Line, _pieChart.Axis(2).TickMinor, StringTable.ReadString(50893), 1, _dialogMode)
-                        Button09 = DirectCast(Btn, ButtonNC)
-                    Case Button7.Name
+                        SetButton09(DirectCast(Btn, ButtonNC))
+                    Case GetButton7().Name
                         _currentCode = 207
-                        Btn = Button7
+                        Btn = GetButton7()
                         AxisHelper.EditTickmark(0, Btn, _pieChart.Axis(3).Line, _pieChart.Axis(3).TickMajor, StringTable.ReadString(50940), 1, _dialogMode)
-                        Button7 = DirectCast(Btn, ButtonNC)
-                    Case Button62.Name
+                        SetButton7(DirectCast(Btn, ButtonNC))
+                    Case GetButton62().Name
                         _currentCode = 208
-                        Btn = Button62
+                        Btn = GetButton62()
                         AxisHelper.EditTickmark(0, Btn, _pieChart.Axis(3).Line, _pieChart.Axis(3).TickMinor, StringTable.ReadString(50993), 1, _dialogMode)
-                        Button6 = DirectCast(Btn, ButtonNC)
+                        SetButton6(DirectCast(Btn, ButtonNC))
                     ' Either of two buttons opens the same dialog for axes 2 and 3. The next Case
                     ' does the same for axes 0 and 1.
-                    Case ButtonNC82.Name, Button01.Name
+                    Case GetButtonNC82().Name, Button01.Name
                         'Horizontal and Vertical Axis Value Position
                         _currentCode = 217
                         AxisHelper.EditAxisNumberPosition(_pieChart.Axis(2), _pieChart.Axis(3), _majorAxis23Flag, _minorAxis23Flag, StringTable.ReadString(51398), _dialogMode, False)
-                    Case ButtonNC84.Name, Button02.Name
+                    Case GetButtonNC84().Name, Button02.Name
                         _currentCode = 218
                         AxisHelper.EditAxisNumberPosition(_pieChart.Axis(0), _pieChart.Axis(1), _majorAxis01Flag, _minorAxis01Flag, StringTable.ReadString(51463), _dialogMode, False)
                     ' Both buttons open the same extend dialog on _pieChart.Meta; only the
                     ' recorded code differs.
-                    Case ButtonNC90.Name
+                    Case GetButtonNC90().Name
                         _currentCode = 219
                         PlotFormFactory.ShowAxisExtendDialog(_pieChart.Meta, StringTable.ReadString(51528), _dialogMode)
-                    Case ButtonNC88.Name
+                    Case GetButtonNC88().Name
                         _currentCode = 220
                         PlotFormFactory.ShowAxisExtendDialog(_pieChart.Meta, StringTable.ReadString(51528), _dialogMode)
                     Case ButtonThree.Name
                         _currentCode = 321
                         ' The comment edited is the one at the selected row + 1.
                         AxisHelper.EditTextButton(ButtonThree, _pieChart.Labs.Comments(GetCheckedListBox20().SelectedIndex + 1), StringTable.ReadString(51897), _dialogMode)
-                    Case BtnValueFormat.Name
+                    Case GetBtnValueFormat().Name
                         _currentCode = 322
                         AxisHelper.EditNumberFormat(StringTable.ReadString(314153), _pieChart.LegendLabelsValues.LabelFormat, _dialogMode)
-                    Case BtnPercentFormat.Name
+                    Case GetBtnPercentFormat().Name
                         _currentCode = 323
                         AxisHelper.EditNumberFormat(StringTable.ReadString(314190), _pieChart.LegendLabelsPercents.LabelFormat, _dialogMode)
                     Case ButtonOne.Name

@@ -29,79 +29,79 @@ Namespace ZENDEZO
           ' the codes run 0 to 16 but skip 12. Inside 1 uses only 0 to 5, 7, 10 and 12. Any table
           ' that reads these codes must stay in step with this one.
           Select Case CType(sender, RadioButton).Name
-            Case RadioButtonThirteenth.Name
+            Case GetRadioButtonThirteenth().Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 0
-            Case RadioButtonTwelfth.Name
+            Case GetRadioButtonTwelfth().Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 1
-            Case RadioButtonEleventh.Name
+            Case GetRadioButtonEleventh().Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 2
-            Case RadioButtonTenth.Name
+            Case GetRadioButtonTenth().Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 3
-            Case RadioButtonNinth.Name
+            Case GetRadioButtonNinth().Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 4
-            Case RadioButtonEighth.Name
+            Case GetRadioButtonEighth().Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 5
-            Case RadioButtonFourth.Name
+            Case GetRadioButtonFourth().Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 6
-            Case RadioButtonThird.Name
+            Case GetRadioButtonThird().Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 7
-            Case RadioButtonSecond.Name
+            Case GetRadioButtonSecond().Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 8
-            Case RadioButtonSeventh.Name
+            Case GetRadioButtonSeventh().Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 9
-            Case RadioButtonSixth.Name
+            Case GetRadioButtonSixth().Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 10
-            Case RadioButtonFifth.Name
+            Case GetRadioButtonFifth().Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 11
-            Case RadioButton4.Name
+            Case GetRadioButton4().Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 13
-            Case RadioButton3.Name
+            Case GetRadioButton3().Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 14
-            Case RadioButton2.Name
+            Case GetRadioButton2().Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 15
-            Case RadioButton1.Name
+            Case GetRadioButton1().Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 16
-            Case RadioButtonFirst.Name
+            Case GetRadioButtonFirst().Name
               _pieChart.Legend.Inside = 1
               _pieChart.Legend.Position = 0
-            Case RadioButtonTwentyFirst.Name
+            Case GetRadioButtonTwentyFirst().Name
               _pieChart.Legend.Inside = 1
               _pieChart.Legend.Position = 1
-            Case RadioButtonTwentieth.Name
+            Case GetRadioButtonTwentieth().Name
               _pieChart.Legend.Inside = 1
               _pieChart.Legend.Position = 2
-            Case RadioButtonSixteenth.Name
+            Case GetRadioButtonSixteenth().Name
               _pieChart.Legend.Inside = 1
               _pieChart.Legend.Position = 3
-            Case RadioButtonFifteenth.Name
+            Case GetRadioButtonFifteenth().Name
               _pieChart.Legend.Inside = 1
               _pieChart.Legend.Position = 4
-            Case RadioButtonFourteenth.Name
+            Case GetRadioButtonFourteenth().Name
               _pieChart.Legend.Inside = 1
               _pieChart.Legend.Position = 5
-            Case RadioButtonNineteenth.Name
+            Case GetRadioButtonNineteenth().Name
               _pieChart.Legend.Inside = 1
               _pieChart.Legend.Position = 7
-            Case RadioButtonEighteenth.Name
+            Case GetRadioButtonEighteenth().Name
               _pieChart.Legend.Inside = 1
               _pieChart.Legend.Position = 12
-            Case RadioButtonSeventeenth.Name
+            Case GetRadioButtonSeventeenth().Name
               _pieChart.Legend.Inside = 1
               _pieChart.Legend.Position = 10
           End Select
@@ -118,14 +118,14 @@ Namespace ZENDEZO
     Private Sub OnCustomModeChanged(ByVal sender As Object, ByVal e As System.EventArgs)
 
       If _isLoaded Then
-        If RadioExampleAuto.Checked Then
+        If GetRadioExampleAuto().Checked Then
           _pieChart.DataLimits.Custom = NoYes.No
           _exYRangeChanged = 1
-          PanelNC222.Enabled = False
+          GetPanelNC222().Enabled = False
         Else
           _pieChart.DataLimits.Custom = NoYes.Yes
           _exYRangeChanged = 1
-          PanelNC222.Enabled = True
+          GetPanelNC222().Enabled = True
         End If
         StartBackgroundRender()
       End If
@@ -138,7 +138,7 @@ Namespace ZENDEZO
         ' Only RadioButtonNC controls may be wired here, or the cast throws.
         If CType(sender, RenlevoControls.RadioButtonNC).Checked Then
           Select Case CType(sender, RenlevoControls.RadioButtonNC).Name
-            Case RadioButton54.Name
+            Case GetRadioButton54().Name
               ' A list index of 0 becomes item 1, so the first entry gives item 1. With no
               ' selection SelectedIndex is -1 and item becomes 0. ResolveLegendLabel turns item
               ' into a label type and an index into that type's GLab array.
@@ -156,7 +156,7 @@ Namespace ZENDEZO
                 Case Enums._CustomLabelType.Percent
                   _pieChart.LegendLabelsPercents.GLab(labelIndex).TxT.CustomRotationType = 0
               End Select
-            Case RadioButton52.Name
+            Case GetRadioButton52().Name
               Dim item As Integer = GetCheckedList18().SelectedIndex + 1
               Dim labelType As Enums._CustomLabelType
               Dim labelIndex As Integer
@@ -187,50 +187,50 @@ Namespace ZENDEZO
             _pieChart.PlotData.SliceDirection = ColorCombo().SelectedIndex
           Case SubjectCombo().Name
             _pieChart.Legend.ActiveOnlyIfMultiGroups = SubjectCombo().SelectedIndex
-          Case ComboBox52.Name
-            _pieChart.Legend.EntryDirection = ComboBox52.SelectedIndex
-          Case ComboBox4.Name
-            _pieChart.Legend.NumColumns = ComboBox4.SelectedIndex
-          Case ComboBoxOne.Name
-            _pieChart.Legend.GLabColorSource = ComboBoxOne.SelectedIndex
-          Case ComboBoxSlot51.Name
-            _pieChart.LegendLabelsOut.GLabColorSource = ComboBoxSlot51.SelectedIndex
-          Case ComboBox46.Name
-            _pieChart.LegendLabelsValues.GLabColorSource = ComboBox46.SelectedIndex
-          Case ComboBox70.Name
-            _pieChart.LegendLabelsPercents.GLabColorSource = ComboBox70.SelectedIndex
-          Case ComboBox50.Name
-            _pieChart.LegendLabelsOut.GLabAngleAll = ComboBox50.SelectedIndex
-          Case ComboBox58.Name
-            _pieChart.LegendLabelsValues.GLabAngleAll = ComboBox58.SelectedIndex
-          Case ComboBox66.Name
-            _pieChart.LegendLabelsPercents.GLabAngleAll = ComboBox66.SelectedIndex
-          Case DropDownGLineStart.Name
+          Case GetComboBox52().Name
+            _pieChart.Legend.EntryDirection = GetComboBox52().SelectedIndex
+          Case GetComboBox4().Name
+            _pieChart.Legend.NumColumns = GetComboBox4().SelectedIndex
+          Case get_ComboBoxOne().Name
+            _pieChart.Legend.GLabColorSource = get_ComboBoxOne().SelectedIndex
+          Case GetComboBoxSlot51().Name
+            _pieChart.LegendLabelsOut.GLabColorSource = GetComboBoxSlot51().SelectedIndex
+          Case GetComboBox46().Name
+            _pieChart.LegendLabelsValues.GLabColorSource = GetComboBox46().SelectedIndex
+          Case GetComboBox70().Name
+            _pieChart.LegendLabelsPercents.GLabColorSource = GetComboBox70().SelectedIndex
+          Case GetComboBox50().Name
+            _pieChart.LegendLabelsOut.GLabAngleAll = GetComboBox50().SelectedIndex
+          Case GetComboBox58().Name
+            _pieChart.LegendLabelsValues.GLabAngleAll = GetComboBox58().SelectedIndex
+          Case GetComboBox66().Name
+            _pieChart.LegendLabelsPercents.GLabAngleAll = GetComboBox66().SelectedIndex
+          Case GetDropDownGLineStart().Name
             With _pieChart.ConnectingLines.GLine(0)
-              .StartReference = DropDownGLineStart.SelectedIndex
+              .StartReference = GetDropDownGLineStart().SelectedIndex
             End With
-          Case DropDownGLineCustomStart.Name
+          Case GetDropDownGLineCustomStart().Name
             ' GLine(0) holds the start and end settings for every line. Custom lines start at 1,
             ' so list index 0 edits GLine(1).
             Dim g As Integer = GetCheckedList96().SelectedIndex + 1
             With _pieChart.ConnectingLines.GLine(g)
-              .StartReference = DropDownGLineCustomStart.SelectedIndex
+              .StartReference = GetDropDownGLineCustomStart().SelectedIndex
             End With
-          Case DropDownGLineCustomEnd.Name
+          Case GetDropDownGLineCustomEnd().Name
             Dim i As Integer = GetCheckedList96().SelectedIndex + 1
             With _pieChart.ConnectingLines.GLine(i)
-              .EndReference = DropDownGLineCustomEnd.SelectedIndex
+              .EndReference = GetDropDownGLineCustomEnd().SelectedIndex
             End With
-          Case DropDownGLineEnd.Name
+          Case GetDropDownGLineEnd().Name
             With _pieChart.ConnectingLines.GLine(0)
-              .EndReference = DropDownGLineEnd.SelectedIndex
+              .EndReference = GetDropDownGLineEnd().SelectedIndex
             End With
-          Case ComboBox2.Name
-            _pieChart.Legend.GLabUseActualSymSize = ComboBox2.SelectedIndex
-          Case ComboBox3.Name
-            _pieChart.Legend.GLabSymDisplayType = ComboBox3.SelectedIndex
-          Case ComboBox1.Name
-            _pieChart.Legend.VertSpacingType = ComboBox1.SelectedIndex
+          Case GetComboBox2().Name
+            _pieChart.Legend.GLabUseActualSymSize = GetComboBox2().SelectedIndex
+          Case GetComboBox3().Name
+            _pieChart.Legend.GLabSymDisplayType = GetComboBox3().SelectedIndex
+          Case GetComboBox1().Name
+            _pieChart.Legend.VertSpacingType = GetComboBox1().SelectedIndex
           Case GetComboBox09().Name
             ' These combos map to axes 0, 1, 3 and 2 in that order, not in name order.
             _pieChart.Axis(0).Ref.DecimalsIn = GetComboBox09().SelectedIndex
@@ -240,31 +240,31 @@ Namespace ZENDEZO
             _pieChart.Axis(3).Ref.DecimalsIn = GetComboBox10().SelectedIndex
           Case GetComboBox22().Name
             _pieChart.Axis(2).Ref.DecimalsIn = GetComboBox22().SelectedIndex
-          Case ComboBox02.Name
+          Case get_ComboBox02().Name
             With _pieChart.Axis(2)
-              .LogBaseId = ComboBox02.SelectedIndex
+              .LogBaseId = get_ComboBox02().SelectedIndex
             End With
             ' Axis 3 always takes Axis 2's log base. Axis 2 must be set first.
             _pieChart.Axis(3).LogBaseId = _pieChart.Axis(2).LogBaseId
-          Case ComboBox03.Name
+          Case get_ComboBox03().Name
             With _pieChart.Axis(2)
-              .LogFormat = ComboBox03.SelectedIndex
+              .LogFormat = get_ComboBox03().SelectedIndex
             End With
             ' Axis 3 copies Axis 2's log format, just as Axis 1 copies Axis 0 below.
             _pieChart.Axis(3).LogFormat = _pieChart.Axis(2).LogFormat
-          Case ComboBox01.Name
+          Case get_ComboBox01().Name
             OnScaleSelectionChanged(0)
-          Case ComboBox05.Name
+          Case get_ComboBox05().Name
             With _pieChart.Axis(0)
-              .LogBaseId = ComboBox05.SelectedIndex
+              .LogBaseId = get_ComboBox05().SelectedIndex
             End With
             _pieChart.Axis(1).LogBaseId = _pieChart.Axis(0).LogBaseId
-          Case ComboBox06.Name
+          Case get_ComboBox06().Name
             With _pieChart.Axis(0)
-              .LogFormat = ComboBox06.SelectedIndex
+              .LogFormat = get_ComboBox06().SelectedIndex
             End With
             _pieChart.Axis(1).LogFormat = _pieChart.Axis(0).LogFormat
-          Case ComboBox04.Name
+          Case get_ComboBox04().Name
             OnScaleSelectionChanged(1)
         End Select
         StartBackgroundRender()
@@ -293,7 +293,7 @@ Namespace ZENDEZO
 
       ' _loadPhase is 1 only while InitializeComponent rebuilds the controls after a reset.
       _loadPhase = 1
-      PopulateControls()
+      InitializeComponent()
       _loadPhase = 0
 
       Cursor.Current = Cursors.Default
@@ -331,7 +331,7 @@ Namespace ZENDEZO
           ' from the new settings.
           _pieChart.Parse(FormatTextConverter.FromFileText(fileText))
           _loadPhase = 1
-          PopulateControls()
+          InitializeComponent()
           _loadPhase = 0
           StartBackgroundRender()
           ' The reader is closed only after parsing, the rebuild and the start of the render.

@@ -34,12 +34,12 @@ Partial Public NotInheritable Class RosePlotFrm
             AddHandler Me.GetCheckedList4().ItemCheck, AddressOf Me.OnLegendItemChecked
             ' Six buttons share HandleRoseButtonClick, which can tell them apart only by sender. A
             ' button added here must also be recognised there.
-            AddHandler Me.SecondButton.Click, AddressOf Me.HandleRoseButtonClick
-            AddHandler Me.Button52.Click, AddressOf Me.HandleRoseButtonClick
-            AddHandler Me.Button04.Click, AddressOf Me.HandleRoseButtonClick
-            AddHandler Me.Button6.Click, AddressOf Me.HandleRoseButtonClick
-            AddHandler Me.Button02.Click, AddressOf Me.HandleRoseButtonClick
-            AddHandler Me.Button7.Click, AddressOf Me.HandleRoseButtonClick
+            AddHandler Me.GetSecondButton().Click, AddressOf Me.HandleRoseButtonClick
+            AddHandler Me.GetButton52().Click, AddressOf Me.HandleRoseButtonClick
+            AddHandler Me.GetButton04().Click, AddressOf Me.HandleRoseButtonClick
+            AddHandler Me.GetButton6().Click, AddressOf Me.HandleRoseButtonClick
+            AddHandler Me.GetButton02().Click, AddressOf Me.HandleRoseButtonClick
+            AddHandler Me.GetButton7().Click, AddressOf Me.HandleRoseButtonClick
         End If
         ' _textItems is filled only from index 1 to 11. Index 0 is not set here.
         Me._textItems(1) = StringTable.ReadString(58354)
@@ -65,356 +65,356 @@ Partial Public NotInheritable Class RosePlotFrm
         ' SetScaleComboBox, and GetScaleComboBox through SetScaleComboBox2. Copy each pair as
         ' written rather than deriving one name from the other.
         Dim dataTypeItems As String = StringTable.ReadString(337191)
-        Dim comboBox As ComboBoxNC = Me.RingComboBox
+        Dim comboBox As ComboBoxNC = Me.GetRingComboBox()
         Me.SetComboBoxIndex(comboBox, dataTypeItems, _rosePlot.DataType)
-        Me.RingComboBox = comboBox
+        Me.SetRingComboBox(comboBox)
         Dim magnitudeTypeItems As String = StringTable.ReadString(337417)
-        comboBox = Me.ComboBox53
+        comboBox = Me.GetComboBox53()
         Me.SetComboBoxIndex(comboBox, magnitudeTypeItems, _rosePlot.MagnitudeType)
-        Me.ComboBox53 = comboBox
+        Me.SetComboBox53(comboBox)
         Dim directionItems As String = StringTable.ReadString(337478)
-        comboBox = Me.ColorComboBox
+        comboBox = Me.GetColorComboBox()
         Me.SetComboBoxIndex(comboBox, directionItems, _rosePlot.Direction)
-        Me.ColorComboBox = comboBox
+        Me.SetColorComboBox(comboBox)
         Dim referenceAngleItems As String = StringTable.ReadString(337531)
-        comboBox = Me.SeriesComboBox
+        comboBox = Me.GetSeriesComboBox()
         ' CStr formats numbers with the current culture. A fractional value such as 2.5 appears as
         ' "2,5" where the decimal separator is a comma, so text read back from these boxes is in
         ' that same culture.
         Me.SetComboBoxText(comboBox, referenceAngleItems, CStr(_rosePlot.ReferenceAngle))
-        Me.SeriesComboBox = comboBox
+        Me.SetSeriesComboBox(comboBox)
         Dim interiorObjectItems As String = StringTable.ReadString(337574)
-        comboBox = Me.SectorComboBox
+        comboBox = Me.GetSectorComboBox()
         Me.SetComboBoxIndex(comboBox, interiorObjectItems, _rosePlot.InteriorObjects)
-        Me.SectorComboBox = comboBox
+        Me.SetSectorComboBox(comboBox)
         Dim radiusItems As String = StringTable.ReadString(337641)
-        comboBox = Me.ScaleComboBox2
+        comboBox = Me.GetScaleComboBox2()
         Me.SetComboBoxText(comboBox, radiusItems, CStr(_rosePlot.InteriorObjectsRadius))
-        Me.ScaleComboBox = comboBox
+        Me.SetScaleComboBox(comboBox)
         Dim binItems As String = StringTable.ReadString(337678)
-        comboBox = Me.SeriesSelector
+        comboBox = Me.GetSeriesSelector()
         Me.SetComboBoxText(comboBox, binItems, CStr(_rosePlot.InteriorObjectsBins))
-        Me.SeriesSelector = comboBox
+        Me.SetSeriesSelector(comboBox)
         Dim maxItems As String = StringTable.ReadString(337785)
-        comboBox = Me.ComboBox7
+        comboBox = Me.GetComboBox7()
         Me.SetComboBoxText(comboBox, maxItems, CStr(_rosePlot.InteriorObjectsMax))
-        Me.ComboBox7 = comboBox
+        Me.SetComboBox7(comboBox)
         Dim rawBinItems As String = StringTable.ReadString(337824)
-        comboBox = Me.ComboBox6
+        comboBox = Me.GetComboBox6()
         Me.SetComboBoxText(comboBox, rawBinItems, CStr(_rosePlot.RawDataBins))
-        Me.ComboBox6 = comboBox
+        Me.SetComboBox6(comboBox)
         Dim rawRadiusItems As String = StringTable.ReadString(337956)
-        comboBox = Me.ComboBox5
+        comboBox = Me.GetComboBox5()
         Me.SetComboBoxText(comboBox, rawRadiusItems, CStr(_rosePlot.RawDataRadius))
-        Me.ComboBox5 = comboBox
+        Me.SetComboBox5(comboBox)
         Dim rawWidthItems As String = StringTable.ReadString(338033)
-        comboBox = Me.ComboBox4
+        comboBox = Me.GetComboBox4()
         Me.SetComboBoxText(comboBox, rawWidthItems, CStr(_rosePlot.RawDataWidth))
-        Me.ComboBox4 = comboBox
+        Me.SetComboBox4(comboBox)
         ' One radius list serves three combo boxes: the reference circle radius, the mean symbol
         ' radius and the mean line radius. Editing that string changes all three.
         Dim circleRadiusItems As String = StringTable.ReadString(338062)
-        Dim optionCheck As CheckBox = Me.CheckBox13
-        Dim optionPanel As Panel = Me.panel9
+        Dim optionCheck As CheckBox = Me.GetCheckBox13()
+        Dim optionPanel As Panel = Me.GetPanel9()
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.ShowReferenceCircle)
-        Me.Panel92 = optionPanel
-        Me.CheckBox13 = optionCheck
-        Dim dropButton As SplitButton = Me.SplitButton12
+        Me.SetPanel92(optionPanel)
+        Me.SetCheckBox13(optionCheck)
+        Dim dropButton As SplitButton = Me.GetSplitButton12()
         Me.InitLineGroupButton(dropButton, _rosePlot.ReferenceCircle)
-        Me.SplitButton12 = dropButton
-        comboBox = Me.ComboBox11
+        Me.SetSplitButton12(dropButton)
+        comboBox = Me.GetComboBox11()
         Me.SetComboBoxText(comboBox, circleRadiusItems, CStr(_rosePlot.ReferenceCircleRadius))
-        Me.ComboBox11 = comboBox
-        optionCheck = Me.CheckBox2
-        optionPanel = Me.Panel22
+        Me.SetComboBox11(comboBox)
+        optionCheck = Me.GetCheckBox2()
+        optionPanel = Me.GetPanel22()
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.ShowMeanSymbols)
-        Me.Panel22 = optionPanel
-        Me.CheckBox2 = optionCheck
-        Dim actionButton As Button = Me.Button22
+        Me.SetPanel22(optionPanel)
+        Me.SetCheckBox2(optionCheck)
+        Dim actionButton As Button = Me.GetButton22()
         Me.WireButtonClick(actionButton)
-        Me.Button22 = actionButton
-        comboBox = Me.ComboBox2
+        Me.SetButton22(actionButton)
+        comboBox = Me.GetComboBox2()
         Me.SetComboBoxText(comboBox, circleRadiusItems, CStr(_rosePlot.MeanSymbolRadius))
-        Me.ComboBox2 = comboBox
-        optionCheck = Me.CheckBox12
-        optionPanel = Me.Panel12
+        Me.SetComboBox2(comboBox)
+        optionCheck = Me.GetCheckBox12()
+        optionPanel = Me.GetPanel12()
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.ShowMeanLines)
-        Me.Panel12 = optionPanel
-        Me.CheckBox12 = optionCheck
-        actionButton = Me.Button1
+        Me.SetPanel12(optionPanel)
+        Me.SetCheckBox12(optionCheck)
+        actionButton = Me.GetButton1()
         Me.WireButtonClick(actionButton)
-        Me.Button1 = actionButton
-        comboBox = Me.ComboBox1
+        Me.SetButton1(actionButton)
+        comboBox = Me.GetComboBox1()
         Me.SetComboBoxText(comboBox, circleRadiusItems, CStr(_rosePlot.MeanLineRadius))
-        Me.ComboBox1 = comboBox
-        optionCheck = Me.ShowLegendCheckBox
-        optionPanel = Me.FooterPanel2
+        Me.SetComboBox1(comboBox)
+        optionCheck = Me.GetShowLegendCheckBox()
+        optionPanel = Me.GetFooterPanel2()
         ' The control names in these blocks do not describe the setting they hold.
         ' ShowLegendCheckBox carries ShowInteriorObjectsFills, and ShowGridCheckBox carries
         ' ShowInteriorObjectsBorders. When changing a binding, go by the property passed in, not
         ' the control name.
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.ShowInteriorObjectsFills)
-        Me.FooterPanel = optionPanel
-        Me.ShowLegendCheckBox = optionCheck
-        actionButton = Me.ApplyButton
+        Me.SetFooterPanel(optionPanel)
+        Me.SetShowLegendCheckBox(optionCheck)
+        actionButton = Me.GetApplyButton()
         Me.WireButtonClick(actionButton)
-        Me.ApplyButton = actionButton
-        optionCheck = Me.ShowGridCheckBox
-        optionPanel = Me.ButtonPanel
+        Me.SetApplyButton(actionButton)
+        optionCheck = Me.GetShowGridCheckBox()
+        optionPanel = Me.GetButtonPanel()
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.ShowInteriorObjectsBorders)
-        Me.ButtonPanel = optionPanel
-        Me.ShowGridCheckBox = optionCheck
-        actionButton = Me.CloseButton3
+        Me.SetButtonPanel(optionPanel)
+        Me.SetShowGridCheckBox(optionCheck)
+        actionButton = Me.GetCloseButton3()
         Me.WireButtonClick(actionButton)
-        Me.CloseButton2 = actionButton
+        Me.SetCloseButton2(actionButton)
         Dim groupDisplayItems As String = StringTable.ReadString(338115)
-        comboBox = Me.AngleComboBox
+        comboBox = Me.GetAngleComboBox()
         Me.SetComboBoxIndex(comboBox, groupDisplayItems, _rosePlot.GroupDisplay)
-        Me.AngleComboBox = comboBox
+        Me.SetAngleComboBox(comboBox)
         ' This is the same list as the interior object radius above, so one string edit changes
         ' both combo boxes.
         Dim petalWidthItems As String = StringTable.ReadString(337641)
-        comboBox = Me.ValueComboBox
+        comboBox = Me.GetValueComboBox()
         Me.SetComboBoxText(comboBox, petalWidthItems, CStr(_rosePlot.RosePetalWidth))
-        Me.ValueComboBox = comboBox
+        Me.SetValueComboBox(comboBox)
         Dim basePercentItems As String = StringTable.ReadString(338174)
-        comboBox = Me.UnitComboBox2
+        comboBox = Me.GetUnitComboBox2()
         Me.SetComboBoxText(comboBox, basePercentItems, CStr(_rosePlot.HistogramBasePercent))
-        Me.UnitComboBox = comboBox
+        Me.SetUnitComboBox(comboBox)
         ' List 338201 also supplies the reference circle minor tick count below. List 338224
         ' supplies both the radial axis count and the major tick count.
         Dim circleCountItems As String = StringTable.ReadString(338201)
-        comboBox = Me.ComboBox51
+        comboBox = Me.GetComboBox51()
         Me.SetComboBoxText(comboBox, circleCountItems, CStr(_rosePlot.NumMagnitudeCircles))
-        Me.ComboBox51 = comboBox
+        Me.SetComboBox51(comboBox)
         Dim axisCountItems As String = StringTable.ReadString(338224)
-        comboBox = Me.NoteComboBox
+        comboBox = Me.GetNoteComboBox()
         Me.SetComboBoxText(comboBox, axisCountItems, CStr(_rosePlot.NumRadialAxes))
-        Me.NoteComboBox = comboBox
-        dropButton = Me.SplitButton36
+        Me.SetNoteComboBox(comboBox)
+        dropButton = Me.GetSplitButton36()
         Me.InitLineGroupButton(dropButton, _rosePlot.MagnitudeCircles)
-        Me.SplitButton36 = dropButton
-        dropButton = Me.SplitButton44
+        Me.SetSplitButton36(dropButton)
+        dropButton = Me.GetSplitButton44()
         Me.InitLineGroupButton(dropButton, _rosePlot.MagnitudeLine)
-        Me.SplitButton44 = dropButton
-        dropButton = Me.ExportSplitButton
+        Me.SetSplitButton44(dropButton)
+        dropButton = Me.GetExportSplitButton()
         Me.InitLineGroupButton(dropButton, _rosePlot.RadialAxesLine)
-        Me.SplitButton0 = dropButton
-        dropButton = Me.SplitButton3
+        Me.SetSplitButton0(dropButton)
+        dropButton = Me.GetSplitButton3()
         Me.InitFillSplitButton(dropButton, _rosePlot.AlternateBinFill1)
-        Me.SplitButton3 = dropButton
-        dropButton = Me.SplitButton1
+        Me.SetSplitButton3(dropButton)
+        dropButton = Me.GetSplitButton1()
         Me.InitFillSplitButton(dropButton, _rosePlot.AlternateBinFill2)
-        Me.SplitButton1 = dropButton
-        actionButton = Me.Button49
+        Me.SetSplitButton1(dropButton)
+        actionButton = Me.GetButton49()
         Me.WireButtonClick(actionButton)
-        Me.Button49 = actionButton
-        optionCheck = Me.CheckBox37
-        optionPanel = Me.Panel35
+        Me.SetButton49(actionButton)
+        optionCheck = Me.GetCheckBox37()
+        optionPanel = Me.GetPanel35()
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.ShowMagnitudeCircles)
-        Me.Panel35 = optionPanel
-        Me.CheckBox37 = optionCheck
-        optionCheck = Me.CheckBox50
-        optionPanel = Me.Panel38
+        Me.SetPanel35(optionPanel)
+        Me.SetCheckBox37(optionCheck)
+        optionCheck = Me.GetCheckBox50()
+        optionPanel = Me.GetPanel38()
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.ShowMagnitudeLabels)
-        Me.Panel38 = optionPanel
-        Me.CheckBox50 = optionCheck
-        optionCheck = Me.CheckBox47
-        optionPanel = Me.Panel43
+        Me.SetPanel38(optionPanel)
+        Me.SetCheckBox50(optionCheck)
+        optionCheck = Me.GetCheckBox47()
+        optionPanel = Me.GetPanel43()
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.ShowMagnitudeLine)
-        Me.Panel43 = optionPanel
-        Me.CheckBox47 = optionCheck
-        optionCheck = Me.CheckBox23
-        optionPanel = Me.Panel4
+        Me.SetPanel43(optionPanel)
+        Me.SetCheckBox47(optionCheck)
+        optionCheck = Me.GetCheckBox23()
+        optionPanel = Me.GetPanel4()
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.ShowAlternateBinFill)
-        Me.Panel4 = optionPanel
-        Me.CheckBox23 = optionCheck
+        Me.SetPanel4(optionPanel)
+        Me.SetCheckBox23(optionCheck)
         Dim labelAngleItems As String = StringTable.ReadString(338243)
-        comboBox = Me.ComboBox45
+        comboBox = Me.GetComboBox45()
         Me.SetComboBoxText(comboBox, labelAngleItems, CStr(_rosePlot.MagnitudeLabelAngle))
-        Me.ComboBox45 = comboBox
-        actionButton = Me.BackButton
+        Me.SetComboBox45(comboBox)
+        actionButton = Me.GetBackButton()
         Me.WireButtonClick(actionButton)
-        Me.BackButton = actionButton
-        Dim spinBox As SpinBoxNC = Me.SpinBox42
+        Me.SetBackButton(actionButton)
+        Dim spinBox As SpinBoxNC = Me.GetSpinBox42()
         Me.SetSpinBoxValue(spinBox, _rosePlot.MagnitudeLabelShiftHorizontal)
-        Me.SpinBox42 = spinBox
-        spinBox = Me.SpinBox41
+        Me.SetSpinBox42(spinBox)
+        spinBox = Me.GetSpinBox41()
         Me.SetSpinBoxValue(spinBox, _rosePlot.MagnitudeLabelShiftVertical)
-        Me.SpinBox41 = spinBox
+        Me.SetSpinBox41(spinBox)
         Dim majorTickItems As String = StringTable.ReadString(338224)
-        comboBox = Me.ComboBox25
+        comboBox = Me.GetComboBox25()
         Me.SetComboBoxText(comboBox, majorTickItems, CStr(_rosePlot.ReferenceCircleNumMajorTicks))
-        Me.ComboBox25 = comboBox
+        Me.SetComboBox25(comboBox)
         Dim minorTickItems As String = StringTable.ReadString(338201)
-        comboBox = Me.ComboBox23
+        comboBox = Me.GetComboBox23()
         Me.SetComboBoxText(comboBox, minorTickItems, CStr(_rosePlot.ReferenceCircleNumMinorTicks))
-        Me.ComboBox23 = comboBox
-        actionButton = Me.NextButton
+        Me.SetComboBox23(comboBox)
+        actionButton = Me.GetNextButton()
         Me.WireButtonClick(actionButton)
-        Me.NextButton = actionButton
+        Me.SetNextButton(actionButton)
         Dim labelRadiusItems As String = StringTable.ReadString(338310)
-        comboBox = Me.ComboBox27
+        comboBox = Me.GetComboBox27()
         Me.SetComboBoxText(comboBox, labelRadiusItems, CStr(_rosePlot.ReferenceCircleLabelRadiusAdd))
-        Me.ComboBox27 = comboBox
-        optionCheck = Me.CheckBox22
-        optionPanel = Me.Panel20
+        Me.SetComboBox27(comboBox)
+        optionCheck = Me.GetCheckBox22()
+        optionPanel = Me.GetPanel20()
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.ShowReferenceCircleLabels)
-        Me.Panel20 = optionPanel
-        Me.CheckBox22 = optionCheck
-        optionCheck = Me.CheckBox17
-        optionPanel = Me.Panel18
+        Me.SetPanel20(optionPanel)
+        Me.SetCheckBox22(optionCheck)
+        optionCheck = Me.GetCheckBox17()
+        optionPanel = Me.GetPanel18()
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.ShowReferenceCircleMajorTickmarks)
-        Me.Panel18 = optionPanel
-        Me.CheckBox17 = optionCheck
-        optionCheck = Me.CheckBox14
-        optionPanel = Me.panel15
+        Me.SetPanel18(optionPanel)
+        Me.SetCheckBox17(optionCheck)
+        optionCheck = Me.GetCheckBox14()
+        optionPanel = Me.GetPanel15()
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.ShowReferenceCircleMinorTickmarks)
-        Me.panel15 = optionPanel
-        Me.CheckBox14 = optionCheck
-        actionButton = Me.Button21
+        Me.SetPanel15(optionPanel)
+        Me.SetCheckBox14(optionCheck)
+        actionButton = Me.GetButton21()
         Me.WireButtonClick(actionButton)
-        Me.Button21 = actionButton
-        actionButton = Me.Button19
+        Me.SetButton21(actionButton)
+        actionButton = Me.GetButton19()
         Me.WireButtonClick(actionButton)
-        Me.Button19 = actionButton
-        actionButton = Me.Button16
+        Me.SetButton19(actionButton)
+        actionButton = Me.GetButton16()
         Me.WireButtonClick(actionButton)
-        Me.Button16 = actionButton
+        Me.SetButton16(actionButton)
         Dim colorFromItems As String = StringTable.ReadString(338371)
-        comboBox = Me.ComboBox29
+        comboBox = Me.GetComboBox29()
         Me.SetComboBoxIndex(comboBox, colorFromItems, _rosePlot.LegendSymbolColorFrom)
-        Me.ComboBox29 = comboBox
+        Me.SetComboBox29(comboBox)
         ' BinOffset and BinOffsetData share one list of suggested values.
         Dim binOffsetItems As String = StringTable.ReadString(338400)
-        comboBox = Me.ComboBox31
+        comboBox = Me.GetComboBox31()
         Me.SetComboBoxText(comboBox, binOffsetItems, CStr(_rosePlot.BinOffset))
-        Me.ComboBox31 = comboBox
-        comboBox = Me.ComboBox3
+        Me.SetComboBox31(comboBox)
+        comboBox = Me.GetComboBox3()
         Me.SetComboBoxText(comboBox, binOffsetItems, CStr(_rosePlot.BinOffsetData))
-        Me.ComboBox3 = comboBox
-        optionCheck = Me.CheckBoxSlot030
-        optionPanel = Me.PanelNC7
+        Me.SetComboBox3(comboBox)
+        optionCheck = Me.GetCheckBoxSlot030()
+        optionPanel = Me.GetPanelNc7()
         ' Title1 and Title2 each use indices 0 to 3. Indices 0 and 2 take their suggestions from
         ' title1Items or title2Items, while indices 1 and 3 share titleTextItems. The load order
         ' is 2, 3, 0, 1. Each check box, panel and combo box is tied to one fixed index, so
         ' reordering the blocks is harmless, but swapping an index is not.
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.Labs.Title1(2).Active)
-        Me.PanelNC7 = optionPanel
-        Me.CheckBoxSlot031 = optionCheck
+        Me.SetPanelNc7(optionPanel)
+        Me.SetCheckBoxSlot031(optionCheck)
         Dim title1Items As String = StringTable.ReadString(338455)
         Dim title2Items As String = StringTable.ReadString(338655)
         Dim titleTextItems As String = StringTable.ReadString(59350)
         comboBox = Me.GetComboBoxSlot048()
         Me.SetComboBoxText(comboBox, title1Items, _rosePlot.Labs.Title1(2).Text)
-        Me.ComboBoxSlot049 = comboBox
-        optionCheck = Me.CheckBoxSlot038
-        optionPanel = Me.PanelNC6
+        Me.SetComboBoxSlot049(comboBox)
+        optionCheck = Me.GetCheckBoxSlot038()
+        optionPanel = Me.GetPanelNc6()
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.Labs.Title2(2).Active)
-        Me.PanelNC6 = optionPanel
-        Me.CheckBoxSlot039 = optionCheck
-        comboBox = Me.ComboBoxSlot042
+        Me.SetPanelNc6(optionPanel)
+        Me.SetCheckBoxSlot039(optionCheck)
+        comboBox = Me.GetComboBoxSlot042()
         Me.SetComboBoxText(comboBox, title2Items, _rosePlot.Labs.Title2(2).Text)
-        Me.ComboBoxSlot043 = comboBox
-        optionCheck = Me.CheckBoxSlot046
-        optionPanel = Me.PanelNC5
+        Me.SetComboBoxSlot043(comboBox)
+        optionCheck = Me.GetCheckBoxSlot046()
+        optionPanel = Me.GetPanelNc5()
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.Labs.Title1(3).Active)
-        Me.PanelNC5 = optionPanel
-        Me.CheckBoxSlot047 = optionCheck
-        comboBox = Me.ComboBoxSlot040
+        Me.SetPanelNc5(optionPanel)
+        Me.SetCheckBoxSlot047(optionCheck)
+        comboBox = Me.GetComboBoxSlot040()
         Me.SetComboBoxText(comboBox, titleTextItems, _rosePlot.Labs.Title1(3).Text)
-        Me.ComboBoxSlot041 = comboBox
-        optionCheck = Me.CheckBoxSlot044
-        optionPanel = Me.PanelNC4
+        Me.SetComboBoxSlot041(comboBox)
+        optionCheck = Me.GetCheckBoxSlot044()
+        optionPanel = Me.GetPanelNc4()
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.Labs.Title2(3).Active)
-        Me.PanelNC4 = optionPanel
-        Me.CheckBoxSlot045 = optionCheck
-        comboBox = Me.ComboBoxSlot036
+        Me.SetPanelNc4(optionPanel)
+        Me.SetCheckBoxSlot045(optionCheck)
+        comboBox = Me.GetComboBoxSlot036()
         Me.SetComboBoxText(comboBox, titleTextItems, _rosePlot.Labs.Title2(3).Text)
-        Me.ComboBoxSlot037 = comboBox
-        optionCheck = Me.CheckBoxNC3
-        optionPanel = Me.PanelNC3
+        Me.SetComboBoxSlot037(comboBox)
+        optionCheck = Me.GetCheckBoxNc3()
+        optionPanel = Me.GetPanelNc3()
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.Labs.Title1(0).Active)
-        Me.PanelNC3 = optionPanel
-        Me.CheckBoxNC3 = optionCheck
-        comboBox = Me.ComboBoxNC2
+        Me.SetPanelNc3(optionPanel)
+        Me.SetCheckBoxNc3(optionCheck)
+        comboBox = Me.GetComboBoxNc2()
         Me.SetComboBoxText(comboBox, title1Items, _rosePlot.Labs.Title1(0).Text)
-        Me.ComboBoxNC2 = comboBox
-        optionCheck = Me.CheckBoxNC4
-        optionPanel = Me.PanelNC2
+        Me.SetComboBoxNc2(comboBox)
+        optionCheck = Me.GetCheckBoxNc4()
+        optionPanel = Me.GetPanelNc2()
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.Labs.Title2(0).Active)
-        Me.PanelNC2 = optionPanel
-        Me.CheckBoxNC4 = optionCheck
-        comboBox = Me.ComboBoxNC1
+        Me.SetPanelNc2(optionPanel)
+        Me.SetCheckBoxNc4(optionCheck)
+        comboBox = Me.GetComboBoxNc1()
         Me.SetComboBoxText(comboBox, title2Items, _rosePlot.Labs.Title2(0).Text)
-        Me.ComboBoxNC1 = comboBox
-        optionCheck = Me.CheckBoxNC1
-        optionPanel = Me.PanelNC9
+        Me.SetComboBoxNc1(comboBox)
+        optionCheck = Me.GetCheckBoxNc1()
+        optionPanel = Me.GetPanelNc9()
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.Labs.Title1(1).Active)
-        Me.PanelNC9 = optionPanel
-        Me.CheckBoxNC1 = optionCheck
-        comboBox = Me.ComboBoxSlot106
+        Me.SetPanelNc9(optionPanel)
+        Me.SetCheckBoxNc1(optionCheck)
+        comboBox = Me.GetComboBoxSlot106()
         Me.SetComboBoxText(comboBox, titleTextItems, _rosePlot.Labs.Title1(1).Text)
-        Me.ComboBoxSlot107 = comboBox
-        optionCheck = Me.CheckBoxNC2
-        optionPanel = Me.PanelNC8
+        Me.SetComboBoxSlot107(comboBox)
+        optionCheck = Me.GetCheckBoxNc2()
+        optionPanel = Me.GetPanelNc8()
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.Labs.Title2(1).Active)
-        Me.PanelNC8 = optionPanel
-        Me.CheckBoxNC2 = optionCheck
-        comboBox = Me.ComboBoxSlot100
+        Me.SetPanelNc8(optionPanel)
+        Me.SetCheckBoxNc2(optionCheck)
+        comboBox = Me.GetComboBoxSlot100()
         Me.SetComboBoxText(comboBox, titleTextItems, _rosePlot.Labs.Title2(1).Text)
-        Me.ComboBoxSlot101 = comboBox
-        actionButton = Me.ButtonSlot026
+        Me.SetComboBoxSlot101(comboBox)
+        actionButton = Me.GetButtonSlot026()
         Me.WireButtonClick(actionButton)
-        Me.ButtonSlot027 = actionButton
-        actionButton = Me.ButtonSlot034
+        Me.SetButtonSlot027(actionButton)
+        actionButton = Me.GetButtonSlot034()
         Me.WireButtonClick(actionButton)
-        Me.ButtonSlot035 = actionButton
-        actionButton = Me.ButtonSlot050
+        Me.SetButtonSlot035(actionButton)
+        actionButton = Me.GetButtonSlot050()
         Me.WireButtonClick(actionButton)
-        Me.ButtonSlot051 = actionButton
-        actionButton = Me.ButtonSlot032
+        Me.SetButtonSlot051(actionButton)
+        actionButton = Me.GetButtonSlot032()
         Me.WireButtonClick(actionButton)
-        Me.ButtonSlot033 = actionButton
-        actionButton = Me.ButtonSlot080
+        Me.SetButtonSlot033(actionButton)
+        actionButton = Me.GetButtonSlot080()
         Me.WireButtonClick(actionButton)
-        Me.ButtonSlot081 = actionButton
-        actionButton = Me.ButtonSlot084
+        Me.SetButtonSlot081(actionButton)
+        actionButton = Me.GetButtonSlot084()
         Me.WireButtonClick(actionButton)
-        Me.ButtonSlot085 = actionButton
-        actionButton = Me.ButtonSlot082
+        Me.SetButtonSlot085(actionButton)
+        actionButton = Me.GetButtonSlot082()
         Me.WireButtonClick(actionButton)
-        Me.ButtonSlot083 = actionButton
-        actionButton = Me.ButtonSlot078
+        Me.SetButtonSlot083(actionButton)
+        actionButton = Me.GetButtonSlot078()
         Me.WireButtonClick(actionButton)
-        Me.ButtonSlot079 = actionButton
-        actionButton = Me.ButtonNC5
+        Me.SetButtonSlot079(actionButton)
+        actionButton = Me.GetButtonNc5()
         Me.WireButtonClick(actionButton)
-        Me.ButtonNC5 = actionButton
-        actionButton = Me.ButtonNC3
+        Me.SetButtonNc5(actionButton)
+        actionButton = Me.GetButtonNc3()
         Me.WireButtonClick(actionButton)
-        Me.ButtonNC3 = actionButton
-        actionButton = Me.ButtonSlot108
+        Me.SetButtonNc3(actionButton)
+        actionButton = Me.GetButtonSlot108()
         Me.WireButtonClick(actionButton)
-        Me.ButtonNC1 = actionButton
-        actionButton = Me.ButtonSlot102
+        Me.SetButtonNc1(actionButton)
+        actionButton = Me.GetButtonSlot102()
         Me.WireButtonClick(actionButton)
-        Me.ButtonSlot103 = actionButton
-        actionButton = Me.ButtonNC4
+        Me.SetButtonSlot103(actionButton)
+        actionButton = Me.GetButtonNc4()
         Me.WireButtonClick(actionButton)
-        Me.ButtonNC4 = actionButton
-        actionButton = Me.ButtonNC2
+        Me.SetButtonNc4(actionButton)
+        actionButton = Me.GetButtonNc2()
         Me.WireButtonClick(actionButton)
-        Me.ButtonNC2 = actionButton
-        actionButton = Me.ButtonSlot104
+        Me.SetButtonNc2(actionButton)
+        actionButton = Me.GetButtonSlot104()
         Me.WireButtonClick(actionButton)
-        Me.ButtonSlot105 = actionButton
-        actionButton = Me.ButtonSlot098
+        Me.SetButtonSlot105(actionButton)
+        actionButton = Me.GetButtonSlot098()
         Me.WireButtonClick(actionButton)
-        Me.ButtonSlot099 = actionButton
-        actionButton = Me.Button03
+        Me.SetButtonSlot099(actionButton)
+        actionButton = Me.GetButton03()
         Me.WireButtonClick(actionButton)
-        Me.Button03 = actionButton
+        Me.SetButton03(actionButton)
         Me.FillCommentList(0)
         ' Only comment entry 1 is shown in the edit fields. Its vertical and horizontal location,
         ' rotation and shifts are read at the slot given by that entry's own LayType. Comments
@@ -424,124 +424,124 @@ Partial Public NotInheritable Class RosePlotFrm
         Dim commentIndex As Integer = 1
         Dim textBox As TextBoxNC = Me.GetTextBox01()
         Me.SetTextBoxText(0, textBox, comments(commentIndex).Text)
-        Me.TextBox01 = textBox
+        Me.SetTextBox01(textBox)
         textBox = Me.GetTextBox03()
         Me.SetTextBoxText(0, textBox, comments(commentIndex).LocationV(comments(commentIndex).LayType))
-        Me.TextBox03 = textBox
+        Me.SetTextBox03(textBox)
         textBox = Me.GetTextBox02()
         Me.SetTextBoxText(0, textBox, comments(commentIndex).LocationH(comments(commentIndex).LayType))
-        Me.TextBox02 = textBox
+        Me.SetTextBox02(textBox)
         spinBox = Me.GetSpinBox01()
         Me.SetSpinBoxValue(spinBox, comments(commentIndex).Rotation(comments(commentIndex).LayType))
-        Me.SpinBox01 = spinBox
+        Me.SetSpinBox01(spinBox)
         spinBox = Me.GetSpinBox02()
         Me.SetSpinBoxValue(spinBox, comments(commentIndex).ShiftV(comments(commentIndex).LayType))
-        Me.SpinBox02 = spinBox
+        Me.SetSpinBox02(spinBox)
         spinBox = Me.GetSpinBox03()
         Me.SetSpinBoxValue(spinBox, comments(commentIndex).ShiftH(comments(commentIndex).LayType))
-        Me.SpinBox03 = spinBox
+        Me.SetSpinBox03(spinBox)
         PlotFormFactory.BuildExtraLines(_rosePlot.NumExtraLines, _rosePlot.ExtraLines, _rosePlot.ExtraLineAddEnds, _rosePlot.GridLine1(0), _rosePlot.GridLine2(0), _rosePlot.GridLine1(1), _rosePlot.GridLine2(1))
         Me.RebuildLegendLines()
-        optionCheck = Me.CheckBox3
-        optionPanel = Me.Panel42
+        optionCheck = Me.GetCheckBox3()
+        optionPanel = Me.GetPanel42()
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.Symbols.ShowSymbols)
-        Me.Panel42 = optionPanel
-        Me.CheckBox3 = optionCheck
-        actionButton = Me.Button32
+        Me.SetPanel42(optionPanel)
+        Me.SetCheckBox3(optionCheck)
+        actionButton = Me.GetButton32()
         Me.WireButtonClick(actionButton)
-        Me.Button32 = actionButton
+        Me.SetButton32(actionButton)
         ' Only symbol reference 1 and extra symbol group 1 are loaded here. Ref and Group must
         ' each hold an element at index 1, or the reads throw IndexOutOfRangeException.
         Dim symbolRefs As LegendStructures.SymbolRefStructure() = _rosePlot.ExtraSymbols.Ref
         Dim refIndex As Integer = 1
         textBox = Me.GetTextBox05()
         Me.SetTextBoxText(0, textBox, symbolRefs(refIndex).LocationX)
-        Me.TextBox05 = textBox
+        Me.SetTextBox05(textBox)
         textBox = Me.GetTextBox04()
         Me.SetTextBoxText(0, textBox, symbolRefs(refIndex).LocationY)
-        Me.TextBox04 = textBox
-        dropButton = Me.SplitButton01
+        Me.SetTextBox04(textBox)
+        dropButton = Me.GetSplitButton01()
         Me.ApplySymbolImage(dropButton, _rosePlot.ExtraSymbols.Group(1))
-        Me.SplitButton01 = dropButton
+        Me.SetSplitButton01(dropButton)
         Me.FillExtraGroupList(0)
-        actionButton = Me.Button42
+        actionButton = Me.GetButton42()
         Me.WireButtonClick(actionButton)
-        Me.Button4 = actionButton
-        actionButton = Me.Button3
+        Me.SetButton4(actionButton)
+        actionButton = Me.GetButton3()
         Me.WireButtonClick(actionButton)
-        Me.Button3 = actionButton
-        actionButton = Me.CloseButton
+        Me.SetButton3(actionButton)
+        actionButton = Me.GetCloseButton()
         Me.WireButtonClick(actionButton)
-        Me.CloseButton = actionButton
-        actionButton = Me.ExportButton
+        Me.SetCloseButton(actionButton)
+        actionButton = Me.GetExportButton()
         Me.WireButtonClick(actionButton)
-        Me.ExportButton = actionButton
-        actionButton = Me.Button9
+        Me.SetExportButton(actionButton)
+        actionButton = Me.GetButton9()
         Me.WireButtonClick(actionButton)
-        Me.Button9 = actionButton
-        actionButton = Me.Button8
+        Me.SetButton9(actionButton)
+        actionButton = Me.GetButton8()
         Me.WireButtonClick(actionButton)
-        Me.Button8 = actionButton
-        actionButton = Me.Button11
+        Me.SetButton8(actionButton)
+        actionButton = Me.GetButton11()
         Me.WireButtonClick(actionButton)
-        Me.Button11 = actionButton
-        actionButton = Me.Button10
+        Me.SetButton11(actionButton)
+        actionButton = Me.GetButton10()
         Me.WireButtonClick(actionButton)
-        Me.Button10 = actionButton
+        Me.SetButton10(actionButton)
         Me.FillListBox(0)
-        optionCheck = Me.GridCheckBox
-        optionPanel = Me.LegendPanel
+        optionCheck = Me.GetGridCheckBox()
+        optionPanel = Me.GetLegendPanel()
         ' Here too the names differ from the settings. GridCheckBox holds ShowBackgroundFrame,
         ' LabelsCheckBox holds ShowBackgroundFill, and AxesCheckBox holds ShowInteriorFill.
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.PD.ShowBackgroundFrame)
-        Me.LegendPanel2 = optionPanel
-        Me.GridCheckBox = optionCheck
-        optionCheck = Me.LabelsCheckBox
-        optionPanel = Me.FooterPanel
+        Me.SetLegendPanel2(optionPanel)
+        Me.SetGridCheckBox(optionCheck)
+        optionCheck = Me.GetLabelsCheckBox()
+        optionPanel = Me.GetFooterPanel()
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.PD.ShowBackgroundFill)
-        Me.FooterPanel2 = optionPanel
-        Me.LabelsCheckBox = optionCheck
-        optionCheck = Me.AxesCheckBox
-        optionPanel = Me.InnerPanel
+        Me.SetFooterPanel2(optionPanel)
+        Me.SetLabelsCheckBox(optionCheck)
+        optionCheck = Me.GetAxesCheckBox()
+        optionPanel = Me.GetInnerPanel()
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.PD.ShowInteriorFill)
-        Me.InnerPanel = optionPanel
-        Me.AxesCheckBox = optionCheck
-        dropButton = Me.ExportSplitButton2
+        Me.SetInnerPanel(optionPanel)
+        Me.SetAxesCheckBox(optionCheck)
+        dropButton = Me.GetExportSplitButton2()
         Me.InitLineGroupButton(dropButton, _rosePlot.PD.BackgroundFrame)
-        Me.ExportSplitButton = dropButton
-        dropButton = Me.SplitButtonSlot054
+        Me.SetExportSplitButton(dropButton)
+        dropButton = Me.GetSplitButtonSlot054()
         Me.InitFillSplitButton(dropButton, _rosePlot.PD.BackgroundFill)
-        Me.SplitButtonSlot055 = dropButton
-        dropButton = Me.SplitButtonSlot052
+        Me.SetSplitButtonSlot055(dropButton)
+        dropButton = Me.GetSplitButtonSlot052()
         Me.InitFillSplitButton(dropButton, _rosePlot.PD.InteriorFill)
-        Me.SplitButtonSlot053 = dropButton
-        spinBox = Me.SpinBoxNC6
+        Me.SetSplitButtonSlot053(dropButton)
+        spinBox = Me.GetSpinBoxNc6()
         Me.SetSpinBoxValue(spinBox, _rosePlot.PD.BackgroundTransparency)
-        Me.SpinBoxNC6 = spinBox
-        spinBox = Me.SpinBoxNC5
+        Me.SetSpinBoxNc6(spinBox)
+        spinBox = Me.GetSpinBoxNc5()
         Me.SetSpinBoxValue(spinBox, _rosePlot.PD.InteriorTransparency)
-        Me.SpinBoxNC5 = spinBox
-        spinBox = Me.SpinBoxNC1
+        Me.SetSpinBoxNc5(spinBox)
+        spinBox = Me.GetSpinBoxNc1()
         ' The page margins are loaded in the order 2, 3, 0, 1 into SpinBoxNc1 to SpinBoxNc4. The
         ' tie is by index, so swapping the Margin index in two of these blocks swaps which margin
         ' each box edits.
         Me.SetSpinBoxValue(spinBox, _rosePlot.PD.Margin(2))
-        Me.SpinBoxNC1 = spinBox
-        spinBox = Me.SpinBoxNC2
+        Me.SetSpinBoxNc1(spinBox)
+        spinBox = Me.GetSpinBoxNc2()
         Me.SetSpinBoxValue(spinBox, _rosePlot.PD.Margin(3))
-        Me.SpinBoxNC2 = spinBox
-        spinBox = Me.SpinBoxNC4
+        Me.SetSpinBoxNc2(spinBox)
+        spinBox = Me.GetSpinBoxNc4()
         Me.SetSpinBoxValue(spinBox, _rosePlot.PD.Margin(0))
-        Me.SpinBoxNC4 = spinBox
-        spinBox = Me.SpinBoxNC3
+        Me.SetSpinBoxNc4(spinBox)
+        spinBox = Me.GetSpinBoxNc3()
         Me.SetSpinBoxValue(spinBox, _rosePlot.PD.Margin(1))
-        Me.SpinBoxNC3 = spinBox
-        spinBox = Me.SpinBox05
+        Me.SetSpinBoxNc3(spinBox)
+        spinBox = Me.get_SpinBox05()
         Me.SetSpinBoxValue(spinBox, _rosePlot.PD.DataHeight)
-        Me.SpinBox05 = spinBox
-        spinBox = Me.SpinBox04
+        Me.set_SpinBox05(spinBox)
+        spinBox = Me.get_SpinBox04()
         Me.SetSpinBoxValue(spinBox, _rosePlot.PD.DataWidth)
-        Me.SpinBox04 = spinBox
+        Me.set_SpinBox04(spinBox)
         ' These five panels are disabled on every load, whatever the stored settings are.
         Me.PanelNC5().Enabled = False
         Me.GetPanel92().Enabled = False
@@ -559,184 +559,184 @@ Partial Public NotInheritable Class RosePlotFrm
         If Me.GetCheckedListBox1().Items.Count > 0 Then
             Me.GetCheckedListBox1().SelectedIndex = 0
         End If
-        actionButton = Me.ButtonSlot086
+        actionButton = Me.GetButtonSlot086()
         Me.WireButtonClick(actionButton)
-        Me.ButtonSlot087 = actionButton
-        actionButton = Me.Button92
+        Me.SetButtonSlot087(actionButton)
+        actionButton = Me.GetButton92()
         Me.WireButtonClick(actionButton)
-        Me.Button93 = actionButton
+        Me.SetButton93(actionButton)
         Me.SyncLegendRadioButtons()
-        optionCheck = Me.CheckBox98
-        optionPanel = Me.Panel86
+        optionCheck = Me.GetCheckBox98()
+        optionPanel = Me.GetPanel86()
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.Legend.Label.Active)
-        Me.Panel87 = optionPanel
-        Me.CheckBox99 = optionCheck
-        optionCheck = Me.CheckBox88
-        optionPanel = Me.Panel90
+        Me.SetPanel87(optionPanel)
+        Me.SetCheckBox99(optionCheck)
+        optionCheck = Me.GetCheckBox88()
+        optionPanel = Me.GetPanel90()
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.Legend.Label2.Active)
-        Me.Panel91 = optionPanel
-        Me.CheckBox89 = optionCheck
-        optionCheck = Me.CheckBoxSlot028
+        Me.SetPanel91(optionPanel)
+        Me.SetCheckBox89(optionCheck)
+        optionCheck = Me.GetCheckBoxSlot028()
         Me.BindCheckToState(optionCheck, _rosePlot.Legend.Active)
-        Me.CheckBoxSlot029 = optionCheck
-        optionCheck = Me.CheckBox01
-        optionPanel = Me.Panel01
+        Me.SetCheckBoxSlot029(optionCheck)
+        optionCheck = Me.get_CheckBox01()
+        optionPanel = Me.get_Panel01()
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.Legend.ShowFrame)
-        Me.Panel01 = optionPanel
-        Me.CheckBox01 = optionCheck
-        optionCheck = Me.CheckBox02
-        optionPanel = Me.Panel02
+        Me.set_Panel01(optionPanel)
+        Me.set_CheckBox01(optionCheck)
+        optionCheck = Me.get_CheckBox02()
+        optionPanel = Me.get_Panel02()
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.Legend.ShowFill)
-        Me.Panel02 = optionPanel
-        Me.CheckBox02 = optionCheck
-        optionCheck = Me.CheckBox66
-        optionPanel = Me.Panel68
-        Dim extraPanel As Panel = Me.Panel1
+        Me.set_Panel02(optionPanel)
+        Me.set_CheckBox02(optionCheck)
+        optionCheck = Me.GetCheckBox66()
+        optionPanel = Me.GetPanel68()
+        Dim extraPanel As Panel = Me.GetPanel1()
         ' ShowGroups drives two panels from one check box through BindCheckToPanels.
         Me.BindCheckToPanels(optionCheck, optionPanel, extraPanel, _rosePlot.Legend.ShowGroups)
-        Me.Panel1 = extraPanel
-        Me.Panel69 = optionPanel
-        Me.CheckBox67 = optionCheck
+        Me.SetPanel1(extraPanel)
+        Me.SetPanel69(optionPanel)
+        Me.SetCheckBox67(optionCheck)
         optionCheck = Me.GetCheckBox82()
         ' The NewColumn flags for the group, text, value and size labels are bound to check boxes
         ' only, with no panel. Each reads element 1 of its label array.
         Me.BindCheckToState(optionCheck, _rosePlot.Legend.GLab(1).NewColumn)
-        Me.CheckBox83 = optionCheck
+        Me.SetCheckBox83(optionCheck)
         optionCheck = Me.GetCheckBox7()
         Me.BindCheckToState(optionCheck, _rosePlot.Legend.TLab(1).NewColumn)
-        Me.CheckBox7 = optionCheck
+        Me.SetCheckBox7(optionCheck)
         optionCheck = Me.CheckBoxNC3()
         Me.BindCheckToState(optionCheck, _rosePlot.Legend.VLab(1).NewColumn)
-        Me.CheckBoxNC3 = optionCheck
+        Me.CheckBoxNC3(optionCheck)
         optionCheck = Me.GetCheckBoxSlot43()
         Me.BindCheckToState(optionCheck, _rosePlot.Legend.SLab(1).NewColumn)
-        Me.CheckBoxSlot43 = optionCheck
+        Me.SetCheckBoxSlot43(optionCheck)
         optionCheck = Me.GetCheckBox104()
-        extraPanel = Me.Panel100
+        extraPanel = Me.GetPanel100()
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.GLab(1).ShowVertSpace)
-        Me.Panel101 = extraPanel
-        Me.CheckBox105 = optionCheck
+        Me.SetPanel101(extraPanel)
+        Me.SetCheckBox105(optionCheck)
         optionCheck = Me.GetCheckBox6()
-        extraPanel = Me.Panel11
+        extraPanel = Me.GetPanel11()
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.TLab(1).ShowVertSpace)
-        Me.Panel11 = extraPanel
-        Me.CheckBox6 = optionCheck
+        Me.SetPanel11(extraPanel)
+        Me.SetCheckBox6(optionCheck)
         optionCheck = Me.CheckBoxNC2()
         extraPanel = Me.PanelNC7()
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.VLab(1).ShowVertSpace)
-        Me.PanelNC7 = extraPanel
-        Me.CheckBoxNC2 = optionCheck
+        Me.PanelNC7(extraPanel)
+        Me.CheckBoxNC2(optionCheck)
         optionCheck = Me.GetCheckBoxSlot42()
-        extraPanel = Me.PanelSlot40
+        extraPanel = Me.GetPanelSlot40()
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.SLab(1).ShowVertSpace)
-        Me.PanelSlot40 = extraPanel
-        Me.CheckBoxSlot42 = optionCheck
+        Me.SetPanelSlot40(extraPanel)
+        Me.SetCheckBoxSlot42(optionCheck)
         optionCheck = Me.GetCheckBox1()
-        extraPanel = Me.Panel2
+        extraPanel = Me.GetPanel2()
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.GLab(1).CustomTitle)
-        Me.Panel2 = extraPanel
-        Me.CheckBox1 = optionCheck
+        Me.SetPanel2(extraPanel)
+        Me.SetCheckBox1(optionCheck)
         optionCheck = Me.GetCheckBox5()
-        extraPanel = Me.panel10
+        extraPanel = Me.GetPanel10()
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.TLab(1).CustomTitle)
-        Me.panel10 = extraPanel
-        Me.CheckBox5 = optionCheck
+        Me.SetPanel10(extraPanel)
+        Me.SetCheckBox5(optionCheck)
         optionCheck = Me.CheckBoxNC1()
         extraPanel = Me.PanelNC6()
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.VLab(1).CustomTitle)
-        Me.PanelNC6 = extraPanel
-        Me.CheckBoxNC1 = optionCheck
+        Me.PanelNC6(extraPanel)
+        Me.CheckBoxNC1(optionCheck)
         optionCheck = Me.GetCheckBoxSlot39()
-        extraPanel = Me.PanelSlot35
+        extraPanel = Me.GetPanelSlot35()
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.SLab(1).CustomTitle)
-        Me.PanelSlot35 = extraPanel
-        Me.CheckBoxSlot39 = optionCheck
+        Me.SetPanelSlot35(extraPanel)
+        Me.SetCheckBoxSlot39(optionCheck)
         Dim legendLabelItems As String = StringTable.ReadString(60160)
-        comboBox = Me.ComboBoxSlot022
+        comboBox = Me.GetComboBoxSlot022()
         Me.SetComboBoxText(comboBox, legendLabelItems, _rosePlot.Legend.Label.Text)
-        Me.ComboBoxSlot023 = comboBox
-        comboBox = Me.ComboBox94
+        Me.SetComboBoxSlot023(comboBox)
+        comboBox = Me.GetComboBox94()
         Me.SetComboBoxText(comboBox, legendLabelItems, _rosePlot.Legend.Label2.Text)
-        Me.ComboBox95 = comboBox
-        dropButton = Me.SplitButton02
+        Me.SetComboBox95(comboBox)
+        dropButton = Me.get_SplitButton02()
         Me.InitFillSplitButton(dropButton, _rosePlot.Legend.Fill)
-        Me.SplitButton02 = dropButton
-        dropButton = Me.SplitButton01
+        Me.set_SplitButton02(dropButton)
+        dropButton = Me.get_SplitButton01()
         Me.InitLineGroupButton(dropButton, _rosePlot.Legend.Frame)
-        Me.SplitButton01 = dropButton
-        actionButton = Me.ButtonSlot024
+        Me.set_SplitButton01(dropButton)
+        actionButton = Me.GetButtonSlot024()
         Me.WireButtonClick(actionButton)
-        Me.ButtonSlot025 = actionButton
-        actionButton = Me.Button96
+        Me.SetButtonSlot025(actionButton)
+        actionButton = Me.GetButton96()
         Me.WireButtonClick(actionButton)
-        Me.Button97 = actionButton
-        actionButton = Me.Button05
+        Me.SetButton97(actionButton)
+        actionButton = Me.GetButton05()
         Me.WireButtonClick(actionButton)
-        Me.Button05 = actionButton
-        actionButton = Me.FirstButton
+        Me.SetButton05(actionButton)
+        actionButton = Me.GetFirstButton()
         Me.WireButtonClick(actionButton)
-        Me.FirstButton = actionButton
-        actionButton = Me.Button07
+        Me.SetFirstButton(actionButton)
+        actionButton = Me.GetButton07()
         Me.WireButtonClick(actionButton)
-        Me.Button07 = actionButton
-        actionButton = Me.Button06
+        Me.SetButton07(actionButton)
+        actionButton = Me.GetButton06()
         Me.WireButtonClick(actionButton)
-        Me.Button06 = actionButton
-        actionButton = Me.ButtonSlot28
+        Me.SetButton06(actionButton)
+        actionButton = Me.GetButtonSlot28()
         Me.WireButtonClick(actionButton)
-        Me.ButtonSlot28 = actionButton
-        actionButton = Me.ButtonSlot07
+        Me.SetButtonSlot28(actionButton)
+        actionButton = Me.GetButtonSlot07()
         Me.WireButtonClick(actionButton)
-        Me.ButtonSlot07 = actionButton
-        actionButton = Me.ButtonSlot27
+        Me.SetButtonSlot07(actionButton)
+        actionButton = Me.GetButtonSlot27()
         Me.WireButtonClick(actionButton)
-        Me.ButtonSlot27 = actionButton
-        actionButton = Me.ButtonSlot05
+        Me.SetButtonSlot27(actionButton)
+        actionButton = Me.GetButtonSlot05()
         Me.WireButtonClick(actionButton)
-        Me.ButtonSlot05 = actionButton
-        actionButton = Me.PrintButton2
+        Me.SetButtonSlot05(actionButton)
+        actionButton = Me.GetPrintButton2()
         Me.WireButtonClick(actionButton)
-        Me.PrintButton = actionButton
+        Me.SetPrintButton(actionButton)
         actionButton = Me.ButtonNC6()
         Me.WireButtonClick(actionButton)
-        Me.ButtonNC6 = actionButton
-        actionButton = Me.SaveButton
+        Me.ButtonNC6(actionButton)
+        actionButton = Me.GetSaveButton()
         Me.WireButtonClick(actionButton)
-        Me.SaveButton = actionButton
+        Me.SetSaveButton(actionButton)
         actionButton = Me.ButtonNC5()
         Me.WireButtonClick(actionButton)
-        Me.ButtonNC5 = actionButton
+        Me.ButtonNC5(actionButton)
         actionButton = Me.ButtonNC2()
         Me.WireButtonClick(actionButton)
-        Me.ButtonNC2 = actionButton
-        actionButton = Me.ButtonSlot52
+        Me.ButtonNC2(actionButton)
+        actionButton = Me.GetButtonSlot52()
         Me.WireButtonClick(actionButton)
-        Me.ButtonSlot52 = actionButton
+        Me.SetButtonSlot52(actionButton)
         actionButton = Me.ButtonNC1()
         Me.WireButtonClick(actionButton)
-        Me.ButtonNC1 = actionButton
-        actionButton = Me.ButtonSlot50
+        Me.ButtonNC1(actionButton)
+        actionButton = Me.GetButtonSlot50()
         Me.WireButtonClick(actionButton)
-        Me.ButtonSlot50 = actionButton
-        spinBox = Me.SecondSpinBox
+        Me.SetButtonSlot50(actionButton)
+        spinBox = Me.GetSecondSpinBox()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Ex.NumGroups)
-        Me.SecondSpinBox = spinBox
-        spinBox = Me.SpinBox
+        Me.SetSecondSpinBox(spinBox)
+        spinBox = Me.GetSpinBox()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Ex.NumPointsPerGroup)
-        Me.SpinBox = spinBox
+        Me.SetSpinBox(spinBox)
         Dim yRangeItems As String = StringTable.ReadString(60213)
-        comboBox = Me.ScaleComboBox
+        comboBox = Me.GetScaleComboBox()
         Me.SetComboBoxText(comboBox, yRangeItems, CStr(_rosePlot.Ex.YMin))
-        Me.ScaleComboBox2 = comboBox
-        comboBox = Me.SeriesComboBox2
+        Me.SetScaleComboBox2(comboBox)
+        comboBox = Me.GetSeriesComboBox2()
         Me.SetComboBoxText(comboBox, yRangeItems, CStr(_rosePlot.Ex.YMax))
-        Me.SeriesComboBox2 = comboBox
-        optionCheck = Me.MainCheckBox
+        Me.SetSeriesComboBox2(comboBox)
+        optionCheck = Me.GetMainCheckBox()
         Me.BindCheckToState(optionCheck, _rosePlot.Ex.YIntsOnly)
-        Me.MainCheckBox = optionCheck
-        actionButton = Me.RunButton
+        Me.SetMainCheckBox(optionCheck)
+        actionButton = Me.GetRunButton()
         Me.WireButtonClick(actionButton)
-        Me.RunButton = actionButton
+        Me.SetRunButton(actionButton)
         ' This block runs only while _handlersActive is False. When the flag is True it is
         ' skipped, and the radios and tool panel keep their current state. Ex.Custom 0 checks the
         ' log radio and disables the tool panel. Ex.Custom 1 checks the linear radio and enables
@@ -754,35 +754,35 @@ Partial Public NotInheritable Class RosePlotFrm
             ' Ex.Custom. That way, loading the stored value does not run HandleExCustomChecked. If
             ' this line moved above the Select Case, the load itself would fire the handler and
             ' act as if the user had switched the radio.
-            AddHandler Me.LogRadio.CheckedChanged, AddressOf Me.HandleExCustomChecked
+            AddHandler Me.GetLogRadio().CheckedChanged, AddressOf Me.HandleExCustomChecked
         End If
-        actionButton = Me.Button2
+        actionButton = Me.GetButton2()
         Me.WireButtonClick(actionButton)
-        Me.Button2 = actionButton
-        actionButton = Me.Button12
+        Me.SetButton2(actionButton)
+        actionButton = Me.GetButton12()
         Me.WireButtonClick(actionButton)
-        Me.Button12 = actionButton
-        actionButton = Me.Button5
+        Me.SetButton12(actionButton)
+        actionButton = Me.GetButton5()
         Me.WireButtonClick(actionButton)
-        Me.Button52 = actionButton
-        actionButton = Me.Button4
+        Me.SetButton52(actionButton)
+        actionButton = Me.GetButton4()
         Me.WireButtonClick(actionButton)
-        Me.Button42 = actionButton
+        Me.SetButton42(actionButton)
         actionButton = Me.ButtonNC4()
         Me.WireButtonClick(actionButton)
-        Me.ButtonNC4 = actionButton
+        Me.ButtonNC4(actionButton)
         actionButton = Me.ButtonNC3()
         Me.WireButtonClick(actionButton)
-        Me.ButtonNC3 = actionButton
-        actionButton = Me.ButtonSlot37
+        Me.ButtonNC3(actionButton)
+        actionButton = Me.GetButtonSlot37()
         Me.WireButtonClick(actionButton)
-        Me.ButtonSlot37 = actionButton
-        actionButton = Me.ButtonSlot36
+        Me.SetButtonSlot37(actionButton)
+        actionButton = Me.GetButtonSlot36()
         Me.WireButtonClick(actionButton)
-        Me.ButtonSlot36 = actionButton
-        spinBox = Me.SpinBox01
+        Me.SetButtonSlot36(actionButton)
+        spinBox = Me.get_SpinBox01()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.Transparency)
-        Me.SpinBox01 = spinBox
+        Me.set_SpinBox01(spinBox)
         Dim groupColorSourceItems As String = StringTable.ReadString(338732)
         Dim textColorSourceItems As String = StringTable.ReadString(60469)
         ' The width source list begins with the value of _statusText, so its text depends on that
@@ -806,58 +806,58 @@ Partial Public NotInheritable Class RosePlotFrm
         End Select
         Dim entryDirectionItems As String = StringTable.ReadString(61168)
         Dim columnCountItems As String = StringTable.ReadString(61201)
-        comboBox = Me.ComboBox58
+        comboBox = Me.GetComboBox58()
         Me.SetComboBoxIndex(comboBox, symbolDisplayItems, _rosePlot.Legend.GLabSymDisplayType)
-        Me.ComboBox59 = comboBox
-        comboBox = Me.ComboBox54
+        Me.SetComboBox59(comboBox)
+        comboBox = Me.GetComboBox54()
         Me.SetComboBoxIndex(comboBox, symbolSizeItems, _rosePlot.Legend.GLabUseActualSymSize)
-        Me.ComboBox55 = comboBox
+        Me.SetComboBox55(comboBox)
         comboBox = Me.ComboBoxNC2()
         Me.SetComboBoxIndex(comboBox, displayAsSquaresItems, _rosePlot.Legend.SLabDisplayAsSquares)
-        Me.ComboBoxNC2 = comboBox
+        Me.ComboBoxNC2(comboBox)
         comboBox = Me.ComboBoxNC1()
         Me.SetComboBoxIndex(comboBox, symbolSizeItems, _rosePlot.Legend.SLabUseActualSymSize)
-        Me.ComboBoxNC1 = comboBox
+        Me.ComboBoxNC1(comboBox)
         comboBox = Me.GetComboBox9()
         Me.SetComboBoxIndex(comboBox, labelOrderItems, _rosePlot.Legend.TLab(1).LabelOrder)
-        Me.ComboBox9 = comboBox
+        Me.SetComboBox9(comboBox)
         textBox = Me.GetTextBox1()
         Me.SetTextBoxText(1, textBox, _rosePlot.Legend.TLab(1).CombiningText)
-        Me.TextBox12 = textBox
-        comboBox = Me.ComboBox74
+        Me.SetTextBox12(textBox)
+        comboBox = Me.GetComboBox74()
         Me.SetComboBoxIndex(comboBox, columnCountItems, _rosePlot.Legend.NumColumns)
-        Me.ComboBox75 = comboBox
-        comboBox = Me.ComboBox80
+        Me.SetComboBox75(comboBox)
+        comboBox = Me.GetComboBox80()
         Me.SetComboBoxIndex(comboBox, entryDirectionItems, _rosePlot.Legend.EntryDirection)
-        Me.ComboBox81 = comboBox
-        comboBox = Me.ComboBox50
+        Me.SetComboBox81(comboBox)
+        comboBox = Me.GetComboBox50()
         Me.SetComboBoxIndex(comboBox, vertSpacingItems, _rosePlot.Legend.VertSpacingType)
-        Me.ComboBox512 = comboBox
-        comboBox = Me.ComboBox01
+        Me.SetComboBox512(comboBox)
+        comboBox = Me.GetComboBox01()
         Me.SetComboBoxIndex(comboBox, groupColorSourceItems, _rosePlot.Legend.GLabColorSource)
-        Me.ComboBox01 = comboBox
-        comboBox = Me.ComboBoxSlot26
+        Me.SetComboBox01(comboBox)
+        comboBox = Me.GetComboBoxSlot26()
         Me.SetComboBoxIndex(comboBox, textColorSourceItems, _rosePlot.Legend.TLabColorSource)
-        Me.ComboBoxSlot26 = comboBox
-        comboBox = Me.ComboBoxSlot22
+        Me.SetComboBoxSlot26(comboBox)
+        comboBox = Me.GetComboBoxSlot22()
         Me.SetComboBoxIndex(comboBox, widthSourceItems, _rosePlot.Legend.TLabWidthSource)
-        Me.ComboBoxSlot22 = comboBox
+        Me.SetComboBoxSlot22(comboBox)
         comboBox = Me.GetComboBox8()
         Me.SetComboBoxIndex(comboBox, showSymbolItems, _rosePlot.Legend.TLab(1).ShowSymbols)
-        Me.ComboBox8 = comboBox
-        comboBox = Me.PlotTypeCombo
+        Me.SetComboBox8(comboBox)
+        comboBox = Me.GetPlotTypeCombo()
         Me.SetComboBoxIndex(comboBox, textColorSourceItems, _rosePlot.Legend.VLabColorSource)
-        Me.PlotTypeCombo = comboBox
+        Me.SetPlotTypeCombo(comboBox)
         comboBox = Me.ComboBoxNC4()
         Me.SetComboBoxIndex(comboBox, widthSourceItems, _rosePlot.Legend.VLabWidthSource)
-        Me.ComboBoxNC4 = comboBox
+        Me.ComboBoxNC4(comboBox)
         comboBox = Me.ComboBoxNC3()
         Me.SetComboBoxIndex(comboBox, sizeColorSourceItems, _rosePlot.Legend.SLabColorSource)
-        Me.ComboBoxNC3 = comboBox
+        Me.ComboBoxNC3(comboBox)
         Dim activeOnlyItems As String = StringTable.ReadString(61312)
-        comboBox = Me.FontComboBox
+        comboBox = Me.GetFontComboBox()
         Me.SetComboBoxIndex(comboBox, activeOnlyItems, _rosePlot.Legend.ActiveOnlyIfMultiGroups)
-        Me.FontComboBox = comboBox
+        Me.SetFontComboBox(comboBox)
         ' A width source of 0 disables the matching width panel, and any other value enables it.
         ' TLab controls PanelSlot16 and VLab controls PanelNC13. The state follows the stored
         ' value at load, not later edits.
@@ -873,69 +873,69 @@ Partial Public NotInheritable Class RosePlotFrm
         End If
         spinBox = Me.GetSpinBox102()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.GLab(1).VerticalSpace)
-        Me.SpinBox103 = spinBox
+        Me.SetSpinBox103(spinBox)
         spinBox = Me.GetSpinBox1()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.TLab(1).VerticalSpace)
-        Me.SpinBox1 = spinBox
+        Me.SetSpinBox1(spinBox)
         spinBox = Me.SpinBoxNC2()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.VLab(1).VerticalSpace)
-        Me.SpinBoxNC2 = spinBox
+        Me.SpinBoxNC2(spinBox)
         spinBox = Me.GetSpinBoxSlot41()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.SLab(1).VerticalSpace)
-        Me.SpinBoxSlot41 = spinBox
+        Me.SetSpinBoxSlot41(spinBox)
         ' Elements 0 and 1 of GLab and SLab are loaded into separate symbol size boxes. TLab and
         ' VLab do the same for width and length, so both slots are edited on this page.
-        spinBox = Me.SpinBox04
+        spinBox = Me.GetSpinBox04()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.GLab(0).SymbolSize)
-        Me.SpinBox04 = spinBox
+        Me.SetSpinBox04(spinBox)
         spinBox = Me.GetThirdSpinBox()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.GLab(1).SymbolSize)
-        Me.ThirdSpinBox = spinBox
+        Me.SetThirdSpinBox(spinBox)
         spinBox = Me.SpinBoxNC1()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.SLab(0).SymbolSize)
-        Me.SpinBoxNC1 = spinBox
+        Me.SpinBoxNC1(spinBox)
         spinBox = Me.GetSpinBoxSlot45()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.SLab(1).SymbolSize)
-        Me.SpinBoxSlot45 = spinBox
-        spinBox = Me.SpinBoxSlot17
+        Me.SetSpinBoxSlot45(spinBox)
+        spinBox = Me.GetSpinBoxSlot17()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.TLab(0).Width)
-        Me.SpinBoxSlot17 = spinBox
+        Me.SetSpinBoxSlot17(spinBox)
         spinBox = Me.GetSpinBoxSlot03()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.TLab(1).Width)
-        Me.SpinBoxSlot03 = spinBox
-        spinBox = Me.SpinBoxSlot19
+        Me.SetSpinBoxSlot03(spinBox)
+        spinBox = Me.GetSpinBoxSlot19()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.TLab(0).Length)
-        Me.SpinBoxSlot19 = spinBox
+        Me.SetSpinBoxSlot19(spinBox)
         spinBox = Me.GetSpinBox2()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.TLab(1).Length)
-        Me.SpinBoxSlot01 = spinBox
+        Me.SetSpinBoxSlot01(spinBox)
         spinBox = Me.SpinBoxNC5()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.VLab(0).Width)
-        Me.SpinBoxNC5 = spinBox
+        Me.SpinBoxNC5(spinBox)
         spinBox = Me.SpinBoxNC6()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.VLab(0).Length)
-        Me.SpinBoxNC6 = spinBox
+        Me.SpinBoxNC6(spinBox)
         spinBox = Me.SpinBoxNC4()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.VLab(1).Width)
-        Me.SpinBoxNC4 = spinBox
+        Me.SpinBoxNC4(spinBox)
         spinBox = Me.SpinBoxNC3()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.VLab(1).Length)
-        Me.SpinBoxNC3 = spinBox
+        Me.SpinBoxNC3(spinBox)
         textBox = Me.GetTextBox12()
         Me.SetTextBoxText(1, textBox, _rosePlot.Legend.GLab(1).Title.Text)
-        Me.TextBox1 = textBox
+        Me.SetTextBox1(textBox)
         textBox = Me.GetTextBox2()
         Me.SetTextBoxText(1, textBox, _rosePlot.Legend.TLab(1).Title.Text)
-        Me.TextBox2 = textBox
+        Me.SetTextBox2(textBox)
         textBox = Me.TextBoxNC1()
         Me.SetTextBoxText(1, textBox, _rosePlot.Legend.VLab(1).Title.Text)
-        Me.TextBoxNC1 = textBox
+        Me.TextBoxNC1(textBox)
         textBox = Me.GetTextBoxSlot38()
         Me.SetTextBoxText(1, textBox, _rosePlot.Legend.SLab(1).Title.Text)
-        Me.TextBoxSlot38 = textBox
+        Me.SetTextBoxSlot38(textBox)
         textBox = Me.GetTextBox06()
         Me.SetTextBoxText(1, textBox, _rosePlot.Legend.GLab(1).TxT.Text)
-        Me.TextBox06 = textBox
+        Me.SetTextBox06(textBox)
         ' The combining text list also depends on the sheet option, but this one is matched by
         ' text. TLab(1).TxT.Text is shown against the On list or the Off list, whichever applies
         ' at load time.
@@ -947,171 +947,171 @@ Partial Public NotInheritable Class RosePlotFrm
         End Select
         comboBox = Me.GetComboBoxSlot08()
         Me.SetComboBoxText(comboBox, combineTextItems, _rosePlot.Legend.TLab(1).TxT.Text)
-        Me.ComboBoxSlot08 = comboBox
+        Me.SetComboBoxSlot08(comboBox)
         textBox = Me.TextBoxNC2()
         Me.SetTextBoxText(1, textBox, _rosePlot.Legend.VLab(1).TxT.Text)
-        Me.TextBoxNC2 = textBox
+        Me.TextBoxNC2(textBox)
         textBox = Me.GetTextBoxSlot48()
         Me.SetTextBoxText(1, textBox, _rosePlot.Legend.SLab(1).TxT.Text)
-        Me.TextBoxSlot48 = textBox
+        Me.SetTextBoxSlot48(textBox)
         optionCheck = Me.GetCheckBox02()
-        extraPanel = Me.Panel07
+        extraPanel = Me.GetPanel07()
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.GLab(1).CustomFont)
-        Me.Panel07 = extraPanel
-        Me.CheckBox02 = optionCheck
+        Me.SetPanel07(extraPanel)
+        Me.SetCheckBox02(optionCheck)
         optionCheck = Me.GetCheckBox01()
-        extraPanel = Me.Panel08
+        extraPanel = Me.GetPanel08()
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.GLab(1).CustomLabel)
-        Me.Panel08 = extraPanel
-        Me.CheckBox01 = optionCheck
+        Me.SetPanel08(extraPanel)
+        Me.SetCheckBox01(optionCheck)
         optionCheck = Me.GetCheckBox03()
-        extraPanel = Me.Panel06
+        extraPanel = Me.GetPanel06()
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.GLab(1).CustomLayout)
-        Me.Panel06 = extraPanel
-        Me.CheckBox03 = optionCheck
+        Me.SetPanel06(extraPanel)
+        Me.SetCheckBox03(optionCheck)
         optionCheck = Me.GetCheckBox62()
-        extraPanel = Me.Panel64
+        extraPanel = Me.GetPanel64()
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.GLab(1).CustomSize)
-        Me.Panel65 = extraPanel
-        Me.CheckBox63 = optionCheck
+        Me.SetPanel65(extraPanel)
+        Me.SetCheckBox63(optionCheck)
         optionCheck = Me.GetCheckBox4()
-        extraPanel = Me.panel8
+        extraPanel = Me.GetPanel8()
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.TLab(1).ShowByGroups)
-        Me.panel8 = extraPanel
-        Me.CheckBox4 = optionCheck
+        Me.SetPanel8(extraPanel)
+        Me.SetCheckBox4(optionCheck)
         optionCheck = Me.GetCheckBoxSlot13()
-        extraPanel = Me.PanelSlot06
+        extraPanel = Me.GetPanelSlot06()
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.TLab(1).CustomFont)
-        Me.PanelSlot06 = extraPanel
-        Me.CheckBoxSlot13 = optionCheck
+        Me.SetPanelSlot06(extraPanel)
+        Me.SetCheckBoxSlot13(optionCheck)
         optionCheck = Me.GetCheckBoxSlot12()
-        extraPanel = Me.PanelSlot04
+        extraPanel = Me.GetPanelSlot04()
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.TLab(1).CustomLayout)
-        Me.PanelSlot04 = extraPanel
-        Me.CheckBoxSlot12 = optionCheck
+        Me.SetPanelSlot04(extraPanel)
+        Me.SetCheckBoxSlot12(optionCheck)
         optionCheck = Me.GetCheckBoxSlot11()
-        extraPanel = Me.PanelSlot02
+        extraPanel = Me.GetPanelSlot02()
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.TLab(1).CustomWidth)
-        Me.PanelSlot02 = extraPanel
-        Me.CheckBoxSlot11 = optionCheck
+        Me.SetPanelSlot02(extraPanel)
+        Me.SetCheckBoxSlot11(optionCheck)
         optionCheck = Me.GetCheckBoxSlot10()
-        extraPanel = Me.Panel122
+        extraPanel = Me.GetPanel122()
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.TLab(1).CustomLength)
-        Me.Panel122 = extraPanel
-        Me.CheckBoxSlot10 = optionCheck
+        Me.SetPanel122(extraPanel)
+        Me.SetCheckBoxSlot10(optionCheck)
         optionCheck = Me.CheckBoxNC7()
         extraPanel = Me.PanelNC11()
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.VLab(1).CustomFont)
-        Me.PanelNC11 = extraPanel
-        Me.CheckBoxNC7 = optionCheck
+        Me.PanelNC11(extraPanel)
+        Me.CheckBoxNC7(optionCheck)
         optionCheck = Me.CheckBoxNC6()
         extraPanel = Me.PanelNC10()
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.VLab(1).CustomLayout)
-        Me.PanelNC10 = extraPanel
-        Me.CheckBoxNC6 = optionCheck
+        Me.PanelNC10(extraPanel)
+        Me.CheckBoxNC6(optionCheck)
         optionCheck = Me.CheckBoxNC5()
         extraPanel = Me.PanelNC9()
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.VLab(1).CustomWidth)
-        Me.PanelNC9 = extraPanel
-        Me.CheckBoxNC5 = optionCheck
+        Me.PanelNC9(extraPanel)
+        Me.CheckBoxNC5(optionCheck)
         optionCheck = Me.CheckBoxNC4()
         extraPanel = Me.PanelNC8()
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.VLab(1).CustomLength)
-        Me.PanelNC8 = extraPanel
-        Me.CheckBoxNC4 = optionCheck
+        Me.PanelNC8(extraPanel)
+        Me.CheckBoxNC4(optionCheck)
         optionCheck = Me.GetCheckBoxSlot55()
-        extraPanel = Me.PanelSlot51
+        extraPanel = Me.GetPanelSlot51()
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.SLab(1).CustomFont)
-        Me.PanelSlot51 = extraPanel
-        Me.CheckBoxNC8 = optionCheck
+        Me.SetPanelSlot51(extraPanel)
+        Me.CheckBoxNC8(optionCheck)
         optionCheck = Me.GetCheckBoxSlot54()
-        extraPanel = Me.PanelSlot49
+        extraPanel = Me.GetPanelSlot49()
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.SLab(1).CustomLayout)
-        Me.PanelSlot49 = extraPanel
-        Me.CheckBoxSlot54 = optionCheck
+        Me.SetPanelSlot49(extraPanel)
+        Me.SetCheckBoxSlot54(optionCheck)
         optionCheck = Me.GetCheckBoxSlot47()
-        extraPanel = Me.PanelSlot44
+        extraPanel = Me.GetPanelSlot44()
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.SLab(1).CustomSize)
-        Me.PanelSlot44 = extraPanel
-        Me.CheckBoxSlot47 = optionCheck
+        Me.SetPanelSlot44(extraPanel)
+        Me.SetCheckBoxSlot47(optionCheck)
         ' The legend's inner margins and outer margins each use indices 0 to 3 in order. Each spin
         ' box stays tied to its own index.
-        spinBox = Me.SpinBox48
+        spinBox = Me.GetSpinBox48()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.MarginInside(0))
-        Me.SpinBox49 = spinBox
-        spinBox = Me.SpinBox46
+        Me.SetSpinBox49(spinBox)
+        spinBox = Me.GetSpinBox46()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.MarginInside(1))
-        Me.SpinBox47 = spinBox
-        spinBox = Me.SpinBox44
+        Me.SetSpinBox47(spinBox)
+        spinBox = Me.GetSpinBox44()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.MarginInside(2))
-        Me.SpinBox45 = spinBox
-        spinBox = Me.SpinBox422
+        Me.SetSpinBox45(spinBox)
+        spinBox = Me.GetSpinBox422()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.MarginInside(3))
-        Me.SpinBox43 = spinBox
-        spinBox = Me.SpinBox40
+        Me.SetSpinBox43(spinBox)
+        spinBox = Me.GetSpinBox40()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.MarginInsideBetweenColumns)
-        Me.SpinBox412 = spinBox
-        spinBox = Me.SpinBox72
+        Me.SetSpinBox412(spinBox)
+        spinBox = Me.GetSpinBox72()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.MarginInsideBetweenSymText)
-        Me.SpinBox73 = spinBox
-        spinBox = Me.SpinBox106
+        Me.SetSpinBox73(spinBox)
+        spinBox = Me.GetSpinBox106()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.MarginBetweenRowSections)
-        Me.SpinBox107 = spinBox
-        spinBox = Me.FirstSpinBox
+        Me.SetSpinBox107(spinBox)
+        spinBox = Me.GetFirstSpinBox()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.Margin(0))
-        Me.FirstSpinBox = spinBox
-        spinBox = Me.SpinBox24
+        Me.SetFirstSpinBox(spinBox)
+        spinBox = Me.GetSpinBox24()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.Margin(1))
-        Me.SpinBox25 = spinBox
-        spinBox = Me.SpinBox30
+        Me.SetSpinBox25(spinBox)
+        spinBox = Me.GetSpinBox30()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.Margin(2))
-        Me.SpinBox31 = spinBox
-        spinBox = Me.SpinBox36
+        Me.SetSpinBox31(spinBox)
+        spinBox = Me.GetSpinBox36()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.Margin(3))
-        Me.SpinBox37 = spinBox
-        spinBox = Me.SpinBox10
+        Me.SetSpinBox37(spinBox)
+        spinBox = Me.GetSpinBox10()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.SpacingAfter)
-        Me.SpinBox11 = spinBox
-        spinBox = Me.SpinBox14
+        Me.SetSpinBox11(spinBox)
+        spinBox = Me.GetSpinBox14()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.SpacingBefore)
-        Me.SpinBox15 = spinBox
-        spinBox = Me.SpinBox03
+        Me.SetSpinBox15(spinBox)
+        spinBox = Me.get_SpinBox03()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.ShiftV)
-        Me.SpinBox03 = spinBox
-        spinBox = Me.SpinBox02
+        Me.set_SpinBox03(spinBox)
+        spinBox = Me.get_SpinBox02()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.ShiftH)
-        Me.SpinBox02 = spinBox
+        Me.set_SpinBox02(spinBox)
         ' These four text boxes are always cleared to empty text rather than loaded from the plot
         ' settings. They start blank on each load.
         Me.UpdateLegendSymbols()
         textBox = Me.GetFourthTextBox()
         Me.SetTextBoxText(0, textBox, "")
-        Me.FourthTextBox = textBox
+        Me.SetFourthTextBox(textBox)
         textBox = Me.GetSecondTextBox()
         Me.SetTextBoxText(0, textBox, "")
-        Me.SecondTextBox = textBox
+        Me.SetSecondTextBox(textBox)
         textBox = Me.GetThirdTextBox()
         Me.SetTextBoxText(0, textBox, "")
-        Me.ThirdTextBox = textBox
+        Me.SetThirdTextBox(textBox)
         textBox = Me.GetFirstTextBox()
         Me.SetTextBoxText(0, textBox, "")
-        Me.FirstTextBox = textBox
+        Me.SetFirstTextBox(textBox)
         Me.PopulateLineList(0)
-        dropButton = Me.SplitButton
+        dropButton = Me.GetSplitButton()
         Me.InitLineGroupButton(dropButton, _rosePlot.Line(1).Line)
-        Me.SplitButton = dropButton
+        Me.SetSplitButton(dropButton)
         ' Only PlotWidth = 1 collapses the panel. A value of 0 or any other value, for example 2,
         ' gives isCollapsed False.
         Dim isCollapsed As Boolean = GlobalSettings.PlotWidth = 1
         actionButton = Me.GetOkButton()
-        extraPanel = Me.CurvedPanel
-        optionPanel = Me.OptionsPanel
+        extraPanel = Me.GetCurvedPanel()
+        optionPanel = Me.GetOptionsPanel()
         Dim mainSplit As SplitContainer = Me.GetMainSplitContainer2()
         ChartHelpers.TogglePanelCollapse(isCollapsed, actionButton, extraPanel, optionPanel, mainSplit)
-        Me.MainSplitContainer2 = mainSplit
-        Me.OptionsPanel2 = optionPanel
-        Me.CurvedPanel = extraPanel
-        Me.OkButton2 = actionButton
+        Me.SetMainSplitContainer2(mainSplit)
+        Me.SetOptionsPanel2(optionPanel)
+        Me.SetCurvedPanel(extraPanel)
+        Me.SetOkButton2(actionButton)
         ' The icon is chosen by a separate test on the same setting. A value of 0 shows
         ' Panel_Expand_Dark, and any other value, including 1, shows Panel_Collapse_Dark. If the
         ' meaning of PlotWidth changes, keep this test and the collapse test above in step.

@@ -29,73 +29,73 @@ Partial Public NotInheritable Class RosePlotFrm
         Dim pnl, subPnl As Control
 
         'IDs for Background Frame
-        If nc = GridCheckBox.Name Then
-            chk = GridCheckBox
-            pnl = LegendPanel
+        If nc = GetGridCheckBox().Name Then
+            chk = GetGridCheckBox()
+            pnl = GetLegendPanel()
             ' The checkbox state sets the stored flag and the enabled state of pnl together, so
             ' the two stay in step.
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.PD.ShowBackgroundFrame)
             ' pnl and chk are passed back through their setters after the toggle. These casts need
             ' PanelNC and CheckBoxNC instances and throw otherwise.
-            LegendPanel2 = CType(pnl, PanelNC)
-            GridCheckBox = CType(chk, CheckBoxNC)
+            Call SetLegendPanel2(CType(pnl, PanelNC))
+            Call SetGridCheckBox(CType(chk, CheckBoxNC))
 
             'ID for Background Fill
-        ElseIf nc = LabelsCheckBox.Name Then
-            chk = LabelsCheckBox
-            pnl = FooterPanel
+        ElseIf nc = GetLabelsCheckBox().Name Then
+            chk = GetLabelsCheckBox()
+            pnl = GetFooterPanel()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.PD.ShowBackgroundFill)
-            FooterPanel2 = CType(pnl, PanelNC)
-            LabelsCheckBox = CType(chk, CheckBoxNC)
+            Call SetFooterPanel2(CType(pnl, PanelNC))
+            Call SetLabelsCheckBox(CType(chk, CheckBoxNC))
 
             'ID for Interior Fill
-        ElseIf nc = AxesCheckBox.Name Then
-            chk = AxesCheckBox
-            pnl = InnerPanel
+        ElseIf nc = GetAxesCheckBox().Name Then
+            chk = GetAxesCheckBox()
+            pnl = GetInnerPanel()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.PD.ShowInteriorFill)
-            InnerPanel = CType(pnl, PanelNC)
-            AxesCheckBox = CType(chk, CheckBoxNC)
+            Call SetInnerPanel(CType(pnl, PanelNC))
+            Call SetAxesCheckBox(CType(chk, CheckBoxNC))
 
             'ID for Legend
-        ElseIf nc = CheckBoxSlot028.Name Then
-            chk = CheckBoxSlot028
+        ElseIf nc = GetCheckBoxSlot028().Name Then
+            chk = GetCheckBoxSlot028()
             ' Only the flag is stored here. This option has no dependent panel to enable or
             ' disable.
             Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Legend.Active)
-            CheckBoxSlot029 = CType(chk, CheckBoxNC)
+            Call SetCheckBoxSlot029(CType(chk, CheckBoxNC))
 
             'IDs for Legend Labels
-        ElseIf nc = CheckBox98.Name Then
-            chk = CheckBox98
-            pnl = Panel86
+        ElseIf nc = GetCheckBox98().Name Then
+            chk = GetCheckBox98()
+            pnl = GetPanel86()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.Label.Active)
-            Panel87 = CType(pnl, PanelNC)
-            CheckBox99 = CType(chk, CheckBoxNC)
+            Call SetPanel87(CType(pnl, PanelNC))
+            Call SetCheckBox99(CType(chk, CheckBoxNC))
 
             'IDs for Legend Labels2
-        ElseIf nc = CheckBox88.Name Then
-            chk = CheckBox88
-            pnl = Panel90
+        ElseIf nc = GetCheckBox88().Name Then
+            chk = GetCheckBox88()
+            pnl = GetPanel90()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.Label2.Active)
-            Panel91 = CType(pnl, PanelNC)
-            CheckBox89 = CType(chk, CheckBoxNC)
+            Call SetPanel91(CType(pnl, PanelNC))
+            Call SetCheckBox89(CType(chk, CheckBoxNC))
 
 
             'ID for Legend Frame
-        ElseIf nc = CheckBox01.Name Then
-            chk = CheckBox01
-            pnl = Panel01
+        ElseIf nc = get_CheckBox01().Name Then
+            chk = get_CheckBox01()
+            pnl = get_Panel01()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.ShowFrame)
-            Panel01 = CType(pnl, PanelNC)
-            CheckBox01 = CType(chk, CheckBoxNC)
+            Call set_Panel01(CType(pnl, PanelNC))
+            Call set_CheckBox01(CType(chk, CheckBoxNC))
 
             'ID for Legend Fill
-        ElseIf nc = CheckBox02.Name Then
-            chk = CheckBox02
-            pnl = Panel02
+        ElseIf nc = get_CheckBox02().Name Then
+            chk = get_CheckBox02()
+            pnl = get_Panel02()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.ShowFill)
-            Panel02 = CType(pnl, PanelNC)
-            CheckBox02 = CType(chk, CheckBoxNC)
+            Call set_Panel02(CType(pnl, PanelNC))
+            Call set_CheckBox02(CType(chk, CheckBoxNC))
 
             'IDs for Legend Group New Column
         ElseIf nc = GetCheckBox82().Name Then
@@ -107,7 +107,7 @@ Partial Public NotInheritable Class RosePlotFrm
             chk = GetCheckBox82()
             ' Stores NewColumn for the selected group only. No panel depends on this flag.
             Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Legend.GLab(V1).NewColumn)
-            CheckBox83 = CType(chk, CheckBoxNC)
+            Call SetCheckBox83(CType(chk, CheckBoxNC))
 
             'IDs for Legend Title New Column
         ElseIf nc = GetCheckBox7().Name Then
@@ -117,7 +117,7 @@ Partial Public NotInheritable Class RosePlotFrm
             chk = GetCheckBox7()
             ' Stores NewColumn for the selected TLab entry only. No panel depends on this flag.
             Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Legend.TLab(V1).NewColumn)
-            CheckBox7 = CType(chk, CheckBoxNC)
+            Call SetCheckBox7(CType(chk, CheckBoxNC))
 
             'IDs for Legend Variable New Column
         ElseIf nc = CheckBoxNC3().Name Then
@@ -126,7 +126,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _indexesC(CheckedListBox2().SelectedIndex + 1)
             chk = CheckBoxNC3()
             Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Legend.VLab(V1).NewColumn)
-            CheckBoxNC3 = CType(chk, CheckBoxNC)
+            Call CheckBoxNC3(CType(chk, CheckBoxNC))
 
             'IDs for Legend SubTitle New Column
         ElseIf nc = GetCheckBoxSlot43().Name Then
@@ -135,7 +135,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _indexesB(CheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot43()
             Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Legend.SLab(V1).NewColumn)
-            CheckBoxSlot43 = CType(chk, CheckBoxNC)
+            Call SetCheckBoxSlot43(CType(chk, CheckBoxNC))
 
             'IDs for Legend Show Vertical Legend Label Spacing
         ElseIf nc = GetCheckBox104().Name Then
@@ -143,10 +143,10 @@ Partial Public NotInheritable Class RosePlotFrm
             ' group.
             V1 = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
             chk = GetCheckBox104()
-            pnl = Panel100
+            pnl = GetPanel100()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GLab(V1).ShowVertSpace)
-            Panel101 = CType(pnl, PanelNC)
-            CheckBox105 = CType(chk, CheckBoxNC)
+            Call SetPanel101(CType(pnl, PanelNC))
+            Call SetCheckBox105(CType(chk, CheckBoxNC))
 
             'IDs for Legend Show Vertical Legend Title Spacing
         ElseIf nc = GetCheckBox6().Name Then
@@ -154,10 +154,10 @@ Partial Public NotInheritable Class RosePlotFrm
             ' entry.
             V1 = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBox6()
-            pnl = Panel11
+            pnl = GetPanel11()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TLab(V1).ShowVertSpace)
-            Panel11 = CType(pnl, PanelNC)
-            CheckBox6 = CType(chk, CheckBoxNC)
+            Call SetPanel11(CType(pnl, PanelNC))
+            Call SetCheckBox6(CType(chk, CheckBoxNC))
 
             'IDs for Legend Show Vertical Legend Variable Spacing
         ElseIf nc = CheckBoxNC2().Name Then
@@ -167,8 +167,8 @@ Partial Public NotInheritable Class RosePlotFrm
             chk = CheckBoxNC2()
             pnl = PanelNC7()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.VLab(V1).ShowVertSpace)
-            PanelNC7 = CType(pnl, PanelNC)
-            CheckBoxNC2 = CType(chk, CheckBoxNC)
+            Call PanelNC7(CType(pnl, PanelNC))
+            Call CheckBoxNC2(CType(chk, CheckBoxNC))
 
             'IDs for Legend Show Vertical SubTitle Group Spacing
         ElseIf nc = GetCheckBoxSlot42().Name Then
@@ -176,29 +176,29 @@ Partial Public NotInheritable Class RosePlotFrm
             ' entry.
             V1 = _indexesB(CheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot42()
-            pnl = PanelSlot40
+            pnl = GetPanelSlot40()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.SLab(V1).ShowVertSpace)
-            PanelSlot40 = CType(pnl, PanelNC)
-            CheckBoxSlot42 = CType(chk, CheckBoxNC)
+            Call SetPanelSlot40(CType(pnl, PanelNC))
+            Call SetCheckBoxSlot42(CType(chk, CheckBoxNC))
 
             'IDs for Legend Title CustomTitle
         ElseIf nc = GetCheckBox1().Name Then
             V1 = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
             chk = GetCheckBox1()
-            pnl = Panel2
+            pnl = GetPanel2()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GLab(V1).CustomTitle)
-            Panel2 = CType(pnl, PanelNC)
-            CheckBox1 = CType(chk, CheckBoxNC)
+            Call SetPanel2(CType(pnl, PanelNC))
+            Call SetCheckBox1(CType(chk, CheckBoxNC))
 
             'IDs for Legend Title CustomTitle
         ElseIf nc = GetCheckBox5().Name Then
             ' V2 holds the TLab index for this branch only. Nothing else in the call reads it.
             V2 = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBox5()
-            pnl = panel10
+            pnl = GetPanel10()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TLab(V2).CustomTitle)
-            panel10 = CType(pnl, PanelNC)
-            CheckBox5 = CType(chk, CheckBoxNC)
+            Call SetPanel10(CType(pnl, PanelNC))
+            Call SetCheckBox5(CType(chk, CheckBoxNC))
 
             'IDs for Legend Title CustomTitle
         ElseIf nc = CheckBoxNC1().Name Then
@@ -207,30 +207,30 @@ Partial Public NotInheritable Class RosePlotFrm
             chk = CheckBoxNC1()
             pnl = PanelNC6()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.VLab(V3).CustomTitle)
-            PanelNC6 = CType(pnl, PanelNC)
-            CheckBoxNC1 = CType(chk, CheckBoxNC)
+            Call PanelNC6(CType(pnl, PanelNC))
+            Call CheckBoxNC1(CType(chk, CheckBoxNC))
 
             'IDs for Legend Title CustomTitle
         ElseIf nc = GetCheckBoxSlot39().Name Then
             ' V4 holds the SLab index for this branch only. Nothing else in the call reads it.
             V4 = _indexesB(CheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot39()
-            pnl = PanelSlot35
+            pnl = GetPanelSlot35()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.SLab(V4).CustomTitle)
-            PanelSlot35 = CType(pnl, PanelNC)
-            CheckBoxSlot39 = CType(chk, CheckBoxNC)
+            Call SetPanelSlot35(CType(pnl, PanelNC))
+            Call SetCheckBoxSlot39(CType(chk, CheckBoxNC))
 
             'IDs for Legend Show Groups
-        ElseIf nc = CheckBox66.Name Then
-            chk = CheckBox66
-            pnl = Panel68
-            subPnl = Panel1
+        ElseIf nc = GetCheckBox66().Name Then
+            chk = GetCheckBox66()
+            pnl = GetPanel68()
+            subPnl = GetPanel1()
             ' One box enables both pnl and subPnl and stores ShowGroups. Both panels are written
             ' back below.
             Call PlotRenderer3.SetDualControlsEnabled(chk, pnl, subPnl, _rosePlot.Legend.ShowGroups)
-            Panel1 = CType(subPnl, PanelNC)
-            Panel69 = CType(pnl, PanelNC)
-            CheckBox67 = CType(chk, CheckBoxNC)
+            Call SetPanel1(CType(subPnl, PanelNC))
+            Call SetPanel69(CType(pnl, PanelNC))
+            Call SetCheckBox67(CType(chk, CheckBoxNC))
 
             'IDs for Legend CustomFontCheckBox
         ElseIf nc = GetCheckBox02().Name Then
@@ -238,37 +238,37 @@ Partial Public NotInheritable Class RosePlotFrm
             ' applies to the group selected when the box changes.
             V1 = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
             chk = GetCheckBox02()
-            pnl = Panel07
+            pnl = GetPanel07()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GLab(V1).CustomFont)
-            Panel07 = CType(pnl, PanelNC)
-            CheckBox02 = CType(chk, CheckBoxNC)
+            Call SetPanel07(CType(pnl, PanelNC))
+            Call SetCheckBox02(CType(chk, CheckBoxNC))
 
             'IDs for Legend CustomLabelCheckBox
         ElseIf nc = GetCheckBox01().Name Then
             V1 = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
             chk = GetCheckBox01()
-            pnl = Panel08
+            pnl = GetPanel08()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GLab(V1).CustomLabel)
-            Panel08 = CType(pnl, PanelNC)
-            CheckBox01 = CType(chk, CheckBoxNC)
+            Call SetPanel08(CType(pnl, PanelNC))
+            Call SetCheckBox01(CType(chk, CheckBoxNC))
 
             'IDs for Legend CustomLayoutCheckBox
         ElseIf nc = GetCheckBox03().Name Then
             V1 = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
             chk = GetCheckBox03()
-            pnl = Panel06
+            pnl = GetPanel06()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GLab(V1).CustomLayout)
-            Panel06 = CType(pnl, PanelNC)
-            CheckBox03 = CType(chk, CheckBoxNC)
+            Call SetPanel06(CType(pnl, PanelNC))
+            Call SetCheckBox03(CType(chk, CheckBoxNC))
 
             'IDs for Legend CustomSizeCheckBox
         ElseIf nc = GetCheckBox62().Name Then
             V1 = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
             chk = GetCheckBox62()
-            pnl = Panel64
+            pnl = GetPanel64()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GLab(V1).CustomSize)
-            Panel65 = CType(pnl, PanelNC)
-            CheckBox63 = CType(chk, CheckBoxNC)
+            Call SetPanel65(CType(pnl, PanelNC))
+            Call SetCheckBox63(CType(chk, CheckBoxNC))
 
             'IDs for Legend CustomFontCheckBox
         ElseIf nc = GetCheckBoxSlot13().Name Then
@@ -276,46 +276,46 @@ Partial Public NotInheritable Class RosePlotFrm
             ' changes which entry later toggles affect.
             V1 = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot13()
-            pnl = PanelSlot06
+            pnl = GetPanelSlot06()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TLab(V1).CustomFont)
-            PanelSlot06 = CType(pnl, PanelNC)
-            CheckBoxSlot13 = CType(chk, CheckBoxNC)
+            Call SetPanelSlot06(CType(pnl, PanelNC))
+            Call SetCheckBoxSlot13(CType(chk, CheckBoxNC))
 
             'IDs for Legend ShowByGroupsCheckBox
         ElseIf nc = GetCheckBox4().Name Then
             V1 = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBox4()
-            pnl = panel8
+            pnl = GetPanel8()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TLab(V1).ShowByGroups)
-            panel8 = CType(pnl, PanelNC)
-            CheckBox4 = CType(chk, CheckBoxNC)
+            Call SetPanel8(CType(pnl, PanelNC))
+            Call SetCheckBox4(CType(chk, CheckBoxNC))
 
             'IDs for Legend CustomLayoutCheckBox
         ElseIf nc = GetCheckBoxSlot12().Name Then
             V1 = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot12()
-            pnl = PanelSlot04
+            pnl = GetPanelSlot04()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TLab(V1).CustomLayout)
-            PanelSlot04 = CType(pnl, PanelNC)
-            CheckBoxSlot12 = CType(chk, CheckBoxNC)
+            Call SetPanelSlot04(CType(pnl, PanelNC))
+            Call SetCheckBoxSlot12(CType(chk, CheckBoxNC))
 
             'IDs for Legend CustomWidthCheckBox
         ElseIf nc = GetCheckBoxSlot11().Name Then
             V1 = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot11()
-            pnl = PanelSlot02
+            pnl = GetPanelSlot02()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TLab(V1).CustomWidth)
-            PanelSlot02 = CType(pnl, PanelNC)
-            CheckBoxSlot11 = CType(chk, CheckBoxNC)
+            Call SetPanelSlot02(CType(pnl, PanelNC))
+            Call SetCheckBoxSlot11(CType(chk, CheckBoxNC))
 
             'IDs for Legend CustomLengthCheckBox
         ElseIf nc = GetCheckBoxSlot10().Name Then
             V1 = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot10()
-            pnl = Panel122
+            pnl = GetPanel122()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TLab(V1).CustomLength)
-            Panel122 = CType(pnl, PanelNC)
-            CheckBoxSlot10 = CType(chk, CheckBoxNC)
+            Call SetPanel122(CType(pnl, PanelNC))
+            Call SetCheckBoxSlot10(CType(chk, CheckBoxNC))
 
             'IDs for Legend CustomFontCheckBox
         ElseIf nc = CheckBoxNC7().Name Then
@@ -325,8 +325,8 @@ Partial Public NotInheritable Class RosePlotFrm
             chk = CheckBoxNC7()
             pnl = PanelNC11()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.VLab(j).CustomFont)
-            PanelNC11 = CType(pnl, PanelNC)
-            CheckBoxNC7 = CType(chk, CheckBoxNC)
+            Call PanelNC11(CType(pnl, PanelNC))
+            Call CheckBoxNC7(CType(chk, CheckBoxNC))
 
             'IDs for Legend CustomLayoutCheckBox
         ElseIf nc = CheckBoxNC6().Name Then
@@ -334,8 +334,8 @@ Partial Public NotInheritable Class RosePlotFrm
             chk = CheckBoxNC6()
             pnl = PanelNC10()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.VLab(j).CustomLayout)
-            PanelNC10 = CType(pnl, PanelNC)
-            CheckBoxNC6 = CType(chk, CheckBoxNC)
+            Call PanelNC10(CType(pnl, PanelNC))
+            Call CheckBoxNC6(CType(chk, CheckBoxNC))
 
             'IDs for Legend CustomWidthCheckBox
         ElseIf nc = CheckBoxNC5().Name Then
@@ -343,8 +343,8 @@ Partial Public NotInheritable Class RosePlotFrm
             chk = CheckBoxNC5()
             pnl = PanelNC9()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.VLab(j).CustomWidth)
-            PanelNC9 = CType(pnl, PanelNC)
-            CheckBoxNC5 = CType(chk, CheckBoxNC)
+            Call PanelNC9(CType(pnl, PanelNC))
+            Call CheckBoxNC5(CType(chk, CheckBoxNC))
 
             'IDs for Legend CustomLengthCheckBox
         ElseIf nc = CheckBoxNC4().Name Then
@@ -352,219 +352,219 @@ Partial Public NotInheritable Class RosePlotFrm
             chk = CheckBoxNC4()
             pnl = PanelNC8()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.VLab(j).CustomLength)
-            PanelNC8 = CType(pnl, PanelNC)
-            CheckBoxNC4 = CType(chk, CheckBoxNC)
+            Call PanelNC8(CType(pnl, PanelNC))
+            Call CheckBoxNC4(CType(chk, CheckBoxNC))
 
             'IDs for Legend CustomFontCheckBox
         ElseIf nc = GetCheckBoxSlot55().Name Then
             ' The subtitle options below all use the SLab entry selected in CheckedListBox1.
             V1 = _indexesB(CheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot55()
-            pnl = PanelSlot51
+            pnl = GetPanelSlot51()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.SLab(V1).CustomFont)
-            PanelSlot51 = CType(pnl, PanelNC)
-            CheckBoxNC8 = CType(chk, CheckBoxNC)
+            Call SetPanelSlot51(CType(pnl, PanelNC))
+            Call CheckBoxNC8(CType(chk, CheckBoxNC))
 
             'IDs for Legend CustomLayoutCheckBox
         ElseIf nc = GetCheckBoxSlot54().Name Then
             V1 = _indexesB(CheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot54()
-            pnl = PanelSlot49
+            pnl = GetPanelSlot49()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.SLab(V1).CustomLayout)
-            PanelSlot49 = CType(pnl, PanelNC)
-            CheckBoxSlot54 = CType(chk, CheckBoxNC)
+            Call SetPanelSlot49(CType(pnl, PanelNC))
+            Call SetCheckBoxSlot54(CType(chk, CheckBoxNC))
 
             'IDs for Legend CustomSizeCheckBox
         ElseIf nc = GetCheckBoxSlot47().Name Then
             V1 = _indexesB(CheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot47()
-            pnl = PanelSlot44
+            pnl = GetPanelSlot44()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.SLab(V1).CustomSize)
-            PanelSlot44 = CType(pnl, PanelNC)
-            CheckBoxSlot47 = CType(chk, CheckBoxNC)
+            Call SetPanelSlot44(CType(pnl, PanelNC))
+            Call SetCheckBoxSlot47(CType(chk, CheckBoxNC))
 
             'IDs for Labels Title1(2)
-        ElseIf nc = CheckBoxSlot030.Name Then
-            chk = CheckBoxSlot030
-            pnl = PanelNC7
+        ElseIf nc = GetCheckBoxSlot030().Name Then
+            chk = GetCheckBoxSlot030()
+            pnl = GetPanelNc7()
             ' The number in Title1 and Title2 picks the title slot. Each slot has its own pair of
             ' boxes, one for Title1 and one for Title2.
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Labs.Title1(2).Active)
-            PanelNC7 = CType(pnl, PanelNC)
-            CheckBoxSlot031 = CType(chk, CheckBoxNC)
+            Call SetPanelNc7(CType(pnl, PanelNC))
+            Call SetCheckBoxSlot031(CType(chk, CheckBoxNC))
 
             'IDs for Title2(2)
-        ElseIf nc = CheckBoxSlot038.Name Then
-            chk = CheckBoxSlot038
-            pnl = PanelNC6
+        ElseIf nc = GetCheckBoxSlot038().Name Then
+            chk = GetCheckBoxSlot038()
+            pnl = GetPanelNc6()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Labs.Title2(2).Active)
-            PanelNC6 = CType(pnl, PanelNC)
-            CheckBoxSlot039 = CType(chk, CheckBoxNC)
+            Call SetPanelNc6(CType(pnl, PanelNC))
+            Call SetCheckBoxSlot039(CType(chk, CheckBoxNC))
 
             'IDs for Labels Title1(3)
-        ElseIf nc = CheckBoxSlot046.Name Then
-            chk = CheckBoxSlot046
-            pnl = PanelNC5
+        ElseIf nc = GetCheckBoxSlot046().Name Then
+            chk = GetCheckBoxSlot046()
+            pnl = GetPanelNc5()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Labs.Title1(3).Active)
-            PanelNC5 = CType(pnl, PanelNC)
-            CheckBoxSlot047 = CType(chk, CheckBoxNC)
+            Call SetPanelNc5(CType(pnl, PanelNC))
+            Call SetCheckBoxSlot047(CType(chk, CheckBoxNC))
 
             'IDs for Title2(3)
-        ElseIf nc = CheckBoxSlot044.Name Then
-            chk = CheckBoxSlot044
-            pnl = PanelNC4
+        ElseIf nc = GetCheckBoxSlot044().Name Then
+            chk = GetCheckBoxSlot044()
+            pnl = GetPanelNc4()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Labs.Title2(3).Active)
-            PanelNC4 = CType(pnl, PanelNC)
-            CheckBoxSlot045 = CType(chk, CheckBoxNC)
+            Call SetPanelNc4(CType(pnl, PanelNC))
+            Call SetCheckBoxSlot045(CType(chk, CheckBoxNC))
 
             'IDs for Labels Title1(0)
-        ElseIf nc = CheckBoxNC3.Name Then
-            chk = CheckBoxNC3
-            pnl = PanelNC3
+        ElseIf nc = GetCheckBoxNc3().Name Then
+            chk = GetCheckBoxNc3()
+            pnl = GetPanelNc3()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Labs.Title1(0).Active)
-            PanelNC3 = CType(pnl, PanelNC)
-            CheckBoxNC3 = CType(chk, CheckBoxNC)
+            Call SetPanelNc3(CType(pnl, PanelNC))
+            Call SetCheckBoxNc3(CType(chk, CheckBoxNC))
 
             'IDs for Title2(0)
-        ElseIf nc = CheckBoxNC4.Name Then
-            chk = CheckBoxNC4
-            pnl = PanelNC2
+        ElseIf nc = GetCheckBoxNc4().Name Then
+            chk = GetCheckBoxNc4()
+            pnl = GetPanelNc2()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Labs.Title2(0).Active)
-            PanelNC2 = CType(pnl, PanelNC)
-            CheckBoxNC4 = CType(chk, CheckBoxNC)
+            Call SetPanelNc2(CType(pnl, PanelNC))
+            Call SetCheckBoxNc4(CType(chk, CheckBoxNC))
 
             'IDs for Labels Title1(1)
-        ElseIf nc = CheckBoxNC1.Name Then
-            chk = CheckBoxNC1
-            pnl = PanelNC9
+        ElseIf nc = GetCheckBoxNc1().Name Then
+            chk = GetCheckBoxNc1()
+            pnl = GetPanelNc9()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Labs.Title1(1).Active)
-            PanelNC9 = CType(pnl, PanelNC)
-            CheckBoxNC1 = CType(chk, CheckBoxNC)
+            Call SetPanelNc9(CType(pnl, PanelNC))
+            Call SetCheckBoxNc1(CType(chk, CheckBoxNC))
 
             'IDs for Title2(1)
-        ElseIf nc = CheckBoxNC2.Name Then
-            chk = CheckBoxNC2
-            pnl = PanelNC8
+        ElseIf nc = GetCheckBoxNc2().Name Then
+            chk = GetCheckBoxNc2()
+            pnl = GetPanelNc8()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Labs.Title2(1).Active)
-            PanelNC8 = CType(pnl, PanelNC)
-            CheckBoxNC2 = CType(chk, CheckBoxNC)
+            Call SetPanelNc8(CType(pnl, PanelNC))
+            Call SetCheckBoxNc2(CType(chk, CheckBoxNC))
 
             'IDs for ShowSymbolsCheckBox
-        ElseIf nc = CheckBox3.Name Then
-            chk = CheckBox3
-            pnl = Panel42
+        ElseIf nc = GetCheckBox3().Name Then
+            chk = GetCheckBox3()
+            pnl = GetPanel42()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Symbols.ShowSymbols)
-            Panel42 = CType(pnl, PanelNC)
-            CheckBox3 = CType(chk, CheckBoxNC)
+            Call SetPanel42(CType(pnl, PanelNC))
+            Call SetCheckBox3(CType(chk, CheckBoxNC))
 
             'IDs for LogBase10Axis1CheckBox
-        ElseIf nc = MainCheckBox.Name Then
+        ElseIf nc = GetMainCheckBox().Name Then
             ' Set to 1 on every toggle of this box, checked or unchecked. No other branch in this
             ' handler sets it.
             _axisRangeChanged = 1
-            chk = MainCheckBox
+            chk = GetMainCheckBox()
             ' This stores YIntsOnly on Ex. The flag has no dependent panel, so only the stored
             ' value changes.
             Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Ex.YIntsOnly)
-            MainCheckBox = CType(chk, CheckBoxNC)
+            Call SetMainCheckBox(CType(chk, CheckBoxNC))
 
             'IDs for ShowReferenceCircleCheckBox
-        ElseIf nc = CheckBox13.Name Then
-            chk = CheckBox13
-            pnl = panel9
+        ElseIf nc = GetCheckBox13().Name Then
+            chk = GetCheckBox13()
+            pnl = GetPanel9()
             ' The reference circle options that follow each have their own box and panel. Turning
             ' this one off does not change their stored flags.
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.ShowReferenceCircle)
-            Panel92 = CType(pnl, PanelNC)
-            CheckBox13 = CType(chk, CheckBoxNC)
+            Call SetPanel92(CType(pnl, PanelNC))
+            Call SetCheckBox13(CType(chk, CheckBoxNC))
 
             'IDs for ShowMeanSymbolsCheckBox
-        ElseIf nc = CheckBox2.Name Then
-            chk = CheckBox2
-            pnl = Panel22
+        ElseIf nc = GetCheckBox2().Name Then
+            chk = GetCheckBox2()
+            pnl = GetPanel22()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.ShowMeanSymbols)
-            Panel22 = CType(pnl, PanelNC)
-            CheckBox2 = CType(chk, CheckBoxNC)
+            Call SetPanel22(CType(pnl, PanelNC))
+            Call SetCheckBox2(CType(chk, CheckBoxNC))
 
             'IDs for ShowMeanLinesCheckBox
-        ElseIf nc = CheckBox12.Name Then
-            chk = CheckBox12
-            pnl = Panel12
+        ElseIf nc = GetCheckBox12().Name Then
+            chk = GetCheckBox12()
+            pnl = GetPanel12()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.ShowMeanLines)
-            Panel12 = CType(pnl, PanelNC)
-            CheckBox12 = CType(chk, CheckBoxNC)
+            Call SetPanel12(CType(pnl, PanelNC))
+            Call SetCheckBox12(CType(chk, CheckBoxNC))
 
             'IDs for ShowInteriorObjectsFillsCheckBox
-        ElseIf nc = ShowLegendCheckBox.Name Then
-            chk = ShowLegendCheckBox
-            pnl = FooterPanel2
+        ElseIf nc = GetShowLegendCheckBox().Name Then
+            chk = GetShowLegendCheckBox()
+            pnl = GetFooterPanel2()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.ShowInteriorObjectsFills)
-            FooterPanel = CType(pnl, PanelNC)
-            ShowLegendCheckBox = CType(chk, CheckBoxNC)
+            Call SetFooterPanel(CType(pnl, PanelNC))
+            Call SetShowLegendCheckBox(CType(chk, CheckBoxNC))
 
             'IDs for ShowInteriorObjectsBorders
-        ElseIf nc = ShowGridCheckBox.Name Then
-            chk = ShowGridCheckBox
-            pnl = ButtonPanel
+        ElseIf nc = GetShowGridCheckBox().Name Then
+            chk = GetShowGridCheckBox()
+            pnl = GetButtonPanel()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.ShowInteriorObjectsBorders)
-            ButtonPanel = CType(pnl, PanelNC)
-            ShowGridCheckBox = CType(chk, CheckBoxNC)
+            Call SetButtonPanel(CType(pnl, PanelNC))
+            Call SetShowGridCheckBox(CType(chk, CheckBoxNC))
 
             'IDs for ShowMagnitudeCirclesCheckBox
-        ElseIf nc = CheckBox37.Name Then
-            chk = CheckBox37
-            pnl = Panel35
+        ElseIf nc = GetCheckBox37().Name Then
+            chk = GetCheckBox37()
+            pnl = GetPanel35()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.ShowMagnitudeCircles)
-            Panel35 = CType(pnl, PanelNC)
-            CheckBox37 = CType(chk, CheckBoxNC)
+            Call SetPanel35(CType(pnl, PanelNC))
+            Call SetCheckBox37(CType(chk, CheckBoxNC))
 
             'IDs for ShowMagnitudeLabelsCheckBox
-        ElseIf nc = CheckBox50.Name Then
-            chk = CheckBox50
-            pnl = Panel38
+        ElseIf nc = GetCheckBox50().Name Then
+            chk = GetCheckBox50()
+            pnl = GetPanel38()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.ShowMagnitudeLabels)
-            Panel38 = CType(pnl, PanelNC)
-            CheckBox50 = CType(chk, CheckBoxNC)
+            Call SetPanel38(CType(pnl, PanelNC))
+            Call SetCheckBox50(CType(chk, CheckBoxNC))
 
             'IDs for ShowMagnitudeLineCheckBox
-        ElseIf nc = CheckBox47.Name Then
-            chk = CheckBox47
-            pnl = Panel43
+        ElseIf nc = GetCheckBox47().Name Then
+            chk = GetCheckBox47()
+            pnl = GetPanel43()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.ShowMagnitudeLine)
-            Panel43 = CType(pnl, PanelNC)
-            CheckBox47 = CType(chk, CheckBoxNC)
+            Call SetPanel43(CType(pnl, PanelNC))
+            Call SetCheckBox47(CType(chk, CheckBoxNC))
 
             'IDs for ShowAlternateBinFillCheckBox
-        ElseIf nc = CheckBox23.Name Then
-            chk = CheckBox23
-            pnl = Panel4
+        ElseIf nc = GetCheckBox23().Name Then
+            chk = GetCheckBox23()
+            pnl = GetPanel4()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.ShowAlternateBinFill)
-            Panel4 = CType(pnl, PanelNC)
-            CheckBox23 = CType(chk, CheckBoxNC)
+            Call SetPanel4(CType(pnl, PanelNC))
+            Call SetCheckBox23(CType(chk, CheckBoxNC))
 
             'IDs for ShowReferenceCircleLabelsCheckBox
-        ElseIf nc = CheckBox22.Name Then
-            chk = CheckBox22
-            pnl = Panel20
+        ElseIf nc = GetCheckBox22().Name Then
+            chk = GetCheckBox22()
+            pnl = GetPanel20()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.ShowReferenceCircleLabels)
-            Panel20 = CType(pnl, PanelNC)
-            CheckBox22 = CType(chk, CheckBoxNC)
+            Call SetPanel20(CType(pnl, PanelNC))
+            Call SetCheckBox22(CType(chk, CheckBoxNC))
 
             'IDs for ShowReferenceCircleMajorTickMarksCheckBox
-        ElseIf nc = CheckBox17.Name Then
-            chk = CheckBox17
-            pnl = Panel18
+        ElseIf nc = GetCheckBox17().Name Then
+            chk = GetCheckBox17()
+            pnl = GetPanel18()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.ShowReferenceCircleMajorTickmarks)
-            Panel18 = CType(pnl, PanelNC)
-            CheckBox17 = CType(chk, CheckBoxNC)
+            Call SetPanel18(CType(pnl, PanelNC))
+            Call SetCheckBox17(CType(chk, CheckBoxNC))
 
             'IDs for ShowReferenceCircleMinorTickMarksCheckBox
-        ElseIf nc = CheckBox14.Name Then
-            chk = CheckBox14
-            pnl = panel15
+        ElseIf nc = GetCheckBox14().Name Then
+            chk = GetCheckBox14()
+            pnl = GetPanel15()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.ShowReferenceCircleMinorTickmarks)
-            panel15 = CType(pnl, PanelNC)
-            CheckBox14 = CType(chk, CheckBoxNC)
+            Call SetPanel15(CType(pnl, PanelNC))
+            Call SetCheckBox14(CType(chk, CheckBoxNC))
 
 
         End If

@@ -11,15 +11,15 @@ Namespace ZENDEZO
         Cursor.Current = Cursors.WaitCursor
         CheckBox063.Checked = GlobalSettings.ShowLegend
         ChartHelpers.ApplyPictureDisplayMode(GlobalSettings.ShowLegend, PictureBox01, 0)
-        Dim legendPanel As Panel = LegendPanel
-        Dim applyButton As RenlevoControls.ButtonOrange = ApplyButton
+        Dim legendPanel As Panel = Me.LegendPanel
+        Dim applyButton As RenlevoControls.ButtonOrange = Me.ApplyButton
         ' The three controls are passed as locals and then written back, so the form keeps
         ' whatever the locals hold after the call.
         Dim menuItem As ToolStripMenuItem = MenuItem1
         CurveFitting.AddVideoMenuItems(legendPanel, applyButton, menuItem)
         MenuItem1 = menuItem
-        ApplyButton = applyButton
-        LegendPanel = legendPanel
+        Me.ApplyButton = applyButton
+        Me.LegendPanel = legendPanel
         Button44.Visible = (GlobalSettings.CurrentProjectInfo.LicenseLevel = Licensing.myLicense.Test)
         If ScatterPlotIn.ScatterParms.ShowNoInt = 0 Then CheckBox36.Visible = False
         If ScatterPlotIn.ScatterParms.ShowAlpha = 0 Then
@@ -142,7 +142,7 @@ Namespace ZENDEZO
     Private Sub OnPanelResize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         Dim mainSplitter As SplitContainer = GetMainSplitter()
         ChartHelpers.SetSplitPanelCollapse(_savedSplitterDistance, mainSplitter)
-        MainSplitter = mainSplitter
+        Me.MainSplitter = mainSplitter
         ChartHelpers.UpdateSplitFixedPanel(SplitContainer01)
     End Sub
     Private Sub OnHelpClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
@@ -158,7 +158,7 @@ Namespace ZENDEZO
             _savedSplitterDistance = GetMainSplitter().SplitterDistance
             Dim mainSplitter As SplitContainer = GetMainSplitter()
             ChartHelpers.SetSplitPanelCollapse(_savedSplitterDistance, mainSplitter)
-            MainSplitter = mainSplitter
+            Me.MainSplitter = mainSplitter
         End If
     End Sub
 End Class
