@@ -18,79 +18,79 @@ Namespace ZENDEZO
                     ' to 16, and Inside 1 takes inside positions 0 to 5, 7, 10 and 12, so the
                     ' number stored depends on which branch a button sits in, not on its place in
                     ' this list.
-                    If W = get_BarRadio().Name Then
+                    If W = BarRadio.Name Then
                         _scatterPlot.Legend.Inside = 0
                         _scatterPlot.Legend.Position = 0
-                    ElseIf W = get_LineRadio().Name Then
+                    ElseIf W = LineRadio.Name Then
                         _scatterPlot.Legend.Inside = 0
                         _scatterPlot.Legend.Position = 1
-                    ElseIf W = get_ScatterRadio().Name Then
+                    ElseIf W = ScatterRadio.Name Then
                         _scatterPlot.Legend.Inside = 0
                         _scatterPlot.Legend.Position = 2
-                    ElseIf W = get_DottedRadio().Name Then
+                    ElseIf W = DottedRadio.Name Then
                         _scatterPlot.Legend.Inside = 0
                         _scatterPlot.Legend.Position = 3
-                    ElseIf W = get_DashedRadio().Name Then
+                    ElseIf W = DashedRadio.Name Then
                         _scatterPlot.Legend.Inside = 0
                         _scatterPlot.Legend.Position = 4
-                    ElseIf W = get_SolidRadio().Name Then
+                    ElseIf W = SolidRadio.Name Then
                         _scatterPlot.Legend.Inside = 0
                         _scatterPlot.Legend.Position = 5
-                    ElseIf W = get_LeftRadio().Name Then
+                    ElseIf W = LeftRadio.Name Then
                         _scatterPlot.Legend.Inside = 0
                         _scatterPlot.Legend.Position = 6
-                    ElseIf W = get_GridRadio().Name Then
+                    ElseIf W = GridRadio.Name Then
                         _scatterPlot.Legend.Inside = 0
                         _scatterPlot.Legend.Position = 7
-                    ElseIf W = get_LogRadio().Name Then
+                    ElseIf W = LogRadio.Name Then
                         _scatterPlot.Legend.Inside = 0
                         _scatterPlot.Legend.Position = 8
-                    ElseIf W = get_BottomRadio().Name Then
+                    ElseIf W = BottomRadio.Name Then
                         _scatterPlot.Legend.Inside = 0
                         _scatterPlot.Legend.Position = 9
-                    ElseIf W = get_TopRadio().Name Then
+                    ElseIf W = TopRadio.Name Then
                         _scatterPlot.Legend.Inside = 0
                         _scatterPlot.Legend.Position = 10
-                    ElseIf W = get_RightRadio().Name Then
+                    ElseIf W = RightRadio.Name Then
                         _scatterPlot.Legend.Inside = 0
                         _scatterPlot.Legend.Position = 11
-                    ElseIf W = GetRadioButton4().Name Then
+                    ElseIf W = RadioButton4.Name Then
                         _scatterPlot.Legend.Inside = 0
                         _scatterPlot.Legend.Position = 13
-                    ElseIf W = GetRadioButton3().Name Then
+                    ElseIf W = RadioButton3.Name Then
                         _scatterPlot.Legend.Inside = 0
                         _scatterPlot.Legend.Position = 14
-                    ElseIf W = GetRadioButton2().Name Then
+                    ElseIf W = RadioButton2.Name Then
                         _scatterPlot.Legend.Inside = 0
                         _scatterPlot.Legend.Position = 15
-                    ElseIf W = GetRadioButton1().Name Then
+                    ElseIf W = RadioButton1.Name Then
                         _scatterPlot.Legend.Inside = 0
                         _scatterPlot.Legend.Position = 16
-                    ElseIf W = get_LinearRadio().Name Then
+                    ElseIf W = LinearRadio.Name Then
                         _scatterPlot.Legend.Inside = 1
                         _scatterPlot.Legend.Position = 0
-                    ElseIf W = get_ErrorRadio().Name Then
+                    ElseIf W = ErrorRadio.Name Then
                         _scatterPlot.Legend.Inside = 1
                         _scatterPlot.Legend.Position = 1
-                    ElseIf W = get_MarkerRadio().Name Then
+                    ElseIf W = MarkerRadio.Name Then
                         _scatterPlot.Legend.Inside = 1
                         _scatterPlot.Legend.Position = 2
-                    ElseIf W = get_ArcRadio().Name Then
+                    ElseIf W = ArcRadio.Name Then
                         _scatterPlot.Legend.Inside = 1
                         _scatterPlot.Legend.Position = 3
-                    ElseIf W = get_PieRadio().Name Then
+                    ElseIf W = PieRadio.Name Then
                         _scatterPlot.Legend.Inside = 1
                         _scatterPlot.Legend.Position = 4
-                    ElseIf W = get_AreaRadio().Name Then
+                    ElseIf W = AreaRadio.Name Then
                         _scatterPlot.Legend.Inside = 1
                         _scatterPlot.Legend.Position = 5
-                    ElseIf W = get_HistogramRadio().Name Then
+                    ElseIf W = HistogramRadio.Name Then
                         _scatterPlot.Legend.Inside = 1
                         _scatterPlot.Legend.Position = 7
-                    ElseIf W = get_BoxRadio().Name Then
+                    ElseIf W = BoxRadio.Name Then
                         _scatterPlot.Legend.Inside = 1
                         _scatterPlot.Legend.Position = 12
-                    ElseIf W = get_RadarRadio().Name Then
+                    ElseIf W = RadarRadio.Name Then
                         _scatterPlot.Legend.Inside = 1
                         _scatterPlot.Legend.Position = 10
                     End If
@@ -103,14 +103,14 @@ Namespace ZENDEZO
             If _initialized Then
                 ' Automatic mode stores Custom 0 and disables PanelNC6. Either mode sets
                 ' _exUpdateFlag to 1.
-                If GetRadioExampleAuto().Checked = True Then
+                If RadioExampleAuto.Checked = True Then
                     _scatterPlot.Ex.Custom = 0
                     _exUpdateFlag = 1
-                    GetPanelNC6().Enabled = False
+                    PanelNC6.Enabled = False
                 Else
                     _scatterPlot.Ex.Custom = 1
                     _exUpdateFlag = 1
-                    GetPanelNC6().Enabled = True
+                    PanelNC6.Enabled = True
                 End If
                 StartBackgroundRedraw()
             End If
@@ -122,69 +122,69 @@ Namespace ZENDEZO
                 ' Most options store the combo's SelectedIndex as is, so reordering a combo's
                 ' items changes the values written to the plot and to saved files.
                 Select Case CType(d, ComboBox).Name
-                    Case GetDropDownFillToConnect().Name : _scatterPlot.ConnFill.FillDirection = GetDropDownFillToConnect().SelectedIndex
-                    Case GetDropDownFillToLinReg().Name : _scatterPlot.RegFill.FillDirection = GetDropDownFillToLinReg().SelectedIndex
-                    Case GetDropDownFillToLoess().Name : _scatterPlot.LoessFill.FillDirection = GetDropDownFillToLoess().SelectedIndex
-                    Case GetDropDownFillToSpline().Name : _scatterPlot.SplineFill.FillDirection = GetDropDownFillToSpline().SelectedIndex
-                    Case get_FontComboBox().Name : _scatterPlot.ConnLine.Option1 = get_FontComboBox().SelectedIndex
-                    Case GetComboBox39().Name : _scatterPlot.Legend.VLabColorSource = GetComboBox39().SelectedIndex
-                    Case GetComboBox1().Name : _scatterPlot.Legend.VLabWidthSource = GetComboBox1().SelectedIndex
+                    Case DropDownFillToConnect.Name : _scatterPlot.ConnFill.FillDirection = DropDownFillToConnect.SelectedIndex
+                    Case DropDownFillToLinReg.Name : _scatterPlot.RegFill.FillDirection = DropDownFillToLinReg.SelectedIndex
+                    Case DropDownFillToLoess.Name : _scatterPlot.LoessFill.FillDirection = DropDownFillToLoess.SelectedIndex
+                    Case DropDownFillToSpline.Name : _scatterPlot.SplineFill.FillDirection = DropDownFillToSpline.SelectedIndex
+                    Case FontComboBox.Name : _scatterPlot.ConnLine.Option1 = FontComboBox.SelectedIndex
+                    Case ComboBox39.Name : _scatterPlot.Legend.VLabColorSource = ComboBox39.SelectedIndex
+                    Case ComboBox1.Name : _scatterPlot.Legend.VLabWidthSource = ComboBox1.SelectedIndex
                         ' A width source of 0 disables Panel43, so its settings can't be edited.
                         If _scatterPlot.Legend.VLabWidthSource = 0 Then
-                            GetPanel43().Enabled = False
+                            Panel43.Enabled = False
                         Else
-                            GetPanel43().Enabled = True
+                            Panel43.Enabled = True
                         End If
-                    Case GetComboBox45().Name : _scatterPlot.Legend.SLabColorSource = GetComboBox45().SelectedIndex
-                    Case get_PlotTypeComboBox().Name : _scatterPlot.Legend.ActiveOnlyIfMultiGroups = get_PlotTypeComboBox().SelectedIndex
+                    Case ComboBox45.Name : _scatterPlot.Legend.SLabColorSource = ComboBox45.SelectedIndex
+                    Case PlotTypeComboBox.Name : _scatterPlot.Legend.ActiveOnlyIfMultiGroups = PlotTypeComboBox.SelectedIndex
                     Case ComboBoxSix().Name
                         ' The choice applies to the group selected in CheckedList1, not to the
                         ' whole legend.
-                        Q = _groupIds(get_CheckedList1().SelectedIndex + 1)
+                        Q = _groupIds(CheckedList1.SelectedIndex + 1)
                         _scatterPlot.Legend.TLab(Q).ShowSymbols = ComboBoxSix().SelectedIndex
                     Case ComboBoxSeven().Name
                         ' _groupIds is read one place past the list index, so list row 0 uses
                         ' _groupIds(1).
-                        ID = _groupIds(get_CheckedList1().SelectedIndex + 1)
+                        ID = _groupIds(CheckedList1.SelectedIndex + 1)
                         _scatterPlot.Legend.TLab(ID).LabelOrder = ComboBoxSeven().SelectedIndex
                     Case ComboBoxNine().Name
                         _scatterPlot.Legend.EntryDirection = ComboBoxNine().SelectedIndex
                     Case ComboBoxEight().Name
                         _scatterPlot.Legend.NumColumns = ComboBoxEight().SelectedIndex
-                    Case GetComboBox082().Name
-                        _scatterPlot.Legend.TLabColorSource = GetComboBox082().SelectedIndex
-                    Case GetComboBox062().Name
-                        _scatterPlot.Legend.TLabWidthSource = GetComboBox062().SelectedIndex
+                    Case ComboBox082.Name
+                        _scatterPlot.Legend.TLabColorSource = ComboBox082.SelectedIndex
+                    Case ComboBox062.Name
+                        _scatterPlot.Legend.TLabWidthSource = ComboBox062.SelectedIndex
                         ' A width source of 0 disables Panel21, in the same way as the VLab width
                         ' source.
                         If _scatterPlot.Legend.TLabWidthSource = 0 Then
-                            GetPanel21().Enabled = False
+                            Panel21.Enabled = False
                         Else
-                            GetPanel21().Enabled = True
+                            Panel21.Enabled = True
                         End If
-                    Case GetComboBox012().Name : _scatterPlot.Legend.GLabColorSource = GetComboBox012().SelectedIndex
+                    Case ComboBox012.Name : _scatterPlot.Legend.GLabColorSource = ComboBox012.SelectedIndex
                     Case ComboBoxTwo().Name : _scatterPlot.Legend.GLabUseActualSymSize = ComboBoxTwo().SelectedIndex
                     Case ComboBoxThree().Name : _scatterPlot.Legend.GLabSymDisplayType = ComboBoxThree().SelectedIndex
                     Case ComboBoxFive().Name : _scatterPlot.Legend.SLabUseActualSymSize = ComboBoxFive().SelectedIndex
                     Case ComboBoxFour().Name : _scatterPlot.Legend.SLabDisplayAsSquares = ComboBoxFour().SelectedIndex
                     Case ComboBoxOne().Name : _scatterPlot.Legend.VertSpacingType = ComboBoxOne().SelectedIndex
-                    Case GetComboBox01().Name
-                        _scatterPlot.Axis(2).LogBaseId = GetComboBox01().SelectedIndex
+                    Case ComboBox01.Name
+                        _scatterPlot.Axis(2).LogBaseId = ComboBox01.SelectedIndex
                         ' Axes 2 and 3 always share one log base and one log format, so both are
                         ' written from the same combo.
                         _scatterPlot.Axis(3).LogBaseId = _scatterPlot.Axis(2).LogBaseId
-                    Case GetComboBox022().Name
-                        _scatterPlot.Axis(2).LogFormat = GetComboBox022().SelectedIndex
+                    Case ComboBox022.Name
+                        _scatterPlot.Axis(2).LogFormat = ComboBox022.SelectedIndex
                         _scatterPlot.Axis(3).LogFormat = _scatterPlot.Axis(2).LogFormat
-                    Case GetComboBox12().Name : ApplyAxisScale(0)
-                    Case GetComboBox04().Name
-                        _scatterPlot.Axis(0).LogBaseId = GetComboBox04().SelectedIndex
+                    Case ComboBox12.Name : ApplyAxisScale(0)
+                    Case ComboBox04.Name
+                        _scatterPlot.Axis(0).LogBaseId = ComboBox04.SelectedIndex
                         ' Axes 0 and 1 are kept paired in the same way as axes 2 and 3.
                         _scatterPlot.Axis(1).LogBaseId = _scatterPlot.Axis(0).LogBaseId
-                    Case GetComboBox05().Name
-                        _scatterPlot.Axis(0).LogFormat = GetComboBox05().SelectedIndex
+                    Case ComboBox05.Name
+                        _scatterPlot.Axis(0).LogFormat = ComboBox05.SelectedIndex
                         _scatterPlot.Axis(1).LogFormat = _scatterPlot.Axis(0).LogFormat
-                    Case GetComboBox03().Name : ApplyAxisScale(1)
+                    Case ComboBox03.Name : ApplyAxisScale(1)
                 End Select
                 StartBackgroundRedraw()
             End If

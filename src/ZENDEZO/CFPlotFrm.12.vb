@@ -10,12 +10,12 @@ Partial Public NotInheritable Class CFPlotFrm
         Dim TPB As RENLEVO1.SplitButton = CType(sender, RENLEVO1.SplitButton)
         Dim tmp As String = TPB.Name
         ' Buttons are matched by Name, so each button name must be unique on the form.
-        If tmp = GetSplitButton34.Name Then
+        If tmp = SplitButton34.Name Then
             _currentStep = 44
-            PlotRenderer3.EditFill(GetSplitButton34, _scatterPlot.PD.BackgroundFill, _dialogMode)
-        ElseIf tmp = GetSplitButton33.Name Then
+            PlotRenderer3.EditFill(SplitButton34, _scatterPlot.PD.BackgroundFill, _dialogMode)
+        ElseIf tmp = SplitButton33.Name Then
             _currentStep = 45
-            PlotRenderer3.EditFill(GetSplitButton33, _scatterPlot.PD.InteriorFill, _dialogMode)
+            PlotRenderer3.EditFill(SplitButton33, _scatterPlot.PD.InteriorFill, _dialogMode)
         ElseIf tmp = PrintSplitButton.Name Then
             _currentStep = 43
             PlotRenderer3.EditFill(PrintSplitButton, _scatterPlot.Legend.Fill, _dialogMode)
@@ -136,7 +136,7 @@ Partial Public NotInheritable Class CFPlotFrm
             Else
                 CheckBox1.Checked = True
             End If
-            GetTextBox06.Text = .TxT.Text
+            TextBox06.Text = .TxT.Text
             TextBox1.Text = .Title.Text
             ' Setting NumericUpDown.Value outside its Minimum..Maximum range throws
             ' ArgumentOutOfRangeException, so stored sizes must fit the control's range.
@@ -180,11 +180,11 @@ Partial Public NotInheritable Class CFPlotFrm
                 GetTextBox01.Text = .Text
                 ' Position, rotation and shift are kept per layout type. The boxes show the values
                 ' for the comment's current LayType only.
-                GetTextBox03.Text = .LocationV(.LayType)
-                GetTextBox02.Text = .LocationH(.LayType)
-                GetSpinBox01.Value = .Rotation(.LayType)
-                GetSpinBox02.Value = .ShiftV(.LayType)
-                GetSpinBox03.Value = .ShiftH(.LayType)
+                TextBox03.Text = .LocationV(.LayType)
+                TextBox02.Text = .LocationH(.LayType)
+                SpinBox01.Value = .Rotation(.LayType)
+                SpinBox02.Value = .ShiftV(.LayType)
+                SpinBox03.Value = .ShiftH(.LayType)
                 StartBackgroundRedraw()
             End With
         End If
@@ -270,8 +270,8 @@ Partial Public NotInheritable Class CFPlotFrm
                 End If
                 TextBox2.Text = .Title.Text
                 GetComboBox22.Text = .TxT.Text
-                GetSpinBox12.Value = .Width
-                GetSpinBox15.Value = .Length
+                SpinBox12.Value = .Width
+                SpinBox15.Value = .Length
                 SpinBox1.Value = .VerticalSpace
                 StartBackgroundRedraw()
             End With
@@ -327,10 +327,10 @@ Partial Public NotInheritable Class CFPlotFrm
                 Else
                     CheckBox3.Checked = True
                 End If
-                GetTextBox1.Text = .TxT.Text
+                TextBox1.Text = .TxT.Text
                 TextBox3.Text = .Title.Text
-                GetSpinBox54.Value = .Width
-                GetSpinBox52.Value = .Length
+                SpinBox54.Value = .Width
+                SpinBox52.Value = .Length
                 SpinBox2.Value = .VerticalSpace
             End With
         End If
@@ -372,7 +372,7 @@ Partial Public NotInheritable Class CFPlotFrm
                 Else
                     CheckBoxFive.Checked = True
                 End If
-                GetTextBox2.Text = .TxT.Text
+                TextBox2.Text = .TxT.Text
                 TextBox4.Text = .Title.Text
                 ' A stored size of zero or less is replaced by 100 and saved back. The spin box
                 ' never receives a non-positive size from here.
@@ -410,8 +410,8 @@ Partial Public NotInheritable Class CFPlotFrm
             Else
                 GetPanel03.Enabled = True
             End If
-            GetTextBox05.Text = .LocationX
-            GetTextBox04.Text = .LocationY
+            TextBox05.Text = .LocationX
+            TextBox04.Text = .LocationY
             ' The preview uses Group with the same index as Ref, so the reference and symbol
             ' arrays must stay aligned by group number.
             PlotFormFactory.DrawSymbolImage(3, _scatterPlot.ExtraSymbols.Group(GrpNumb), GetSplitButton012.Image)

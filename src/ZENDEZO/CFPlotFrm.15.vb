@@ -79,39 +79,39 @@ Partial Public NotInheritable Class CFPlotFrm
                 ' SelectedIndex 2 reads GroupOrder(3) to get the GroupLabels slot. A SelectedIndex
                 ' of -1 reads GroupOrder(0). The selection is read when the reset runs, so it must
                 ' still point at the row that was previewed.
-                g = _scatterPlot.Legend.GroupOrder(get_CheckedList4().SelectedIndex + 1)
+                g = _scatterPlot.Legend.GroupOrder(CheckedList4.SelectedIndex + 1)
                 _scatterPlot.Legend.GroupLabels(g).TxT = DirectCast(_textLines.Clone(), Reporting.LegendStructures.TextLineStructure)
             Case 22, 24
                 _scatterPlot.Legend.TextLabels(0).TxT = DirectCast(_textLines.Clone(), Reporting.LegendStructures.TextLineStructure)
             Case 23, 25
                 ' The selected position plus one is mapped through _groupIds to find the
                 ' TextLabels slot. For example, SelectedIndex 0 reads _groupIds(1).
-                _scatterPlot.Legend.TextLabels(_groupIds(get_CheckedList1().SelectedIndex + 1)).TxT = DirectCast(_textLines.Clone(), Reporting.LegendStructures.TextLineStructure)
+                _scatterPlot.Legend.TextLabels(_groupIds(CheckedList1.SelectedIndex + 1)).TxT = DirectCast(_textLines.Clone(), Reporting.LegendStructures.TextLineStructure)
             Case 26, 28
                 _scatterPlot.Legend.ValueLabels2(0).TxT = DirectCast(_textLines.Clone(), Reporting.LegendStructures.TextLineStructure)
             Case 27, 29
                 ' Same pattern, with _groupValues choosing the ValueLabels2 slot from
                 ' CheckedList3.
-                _scatterPlot.Legend.ValueLabels2(_groupValues(get_CheckedList3().SelectedIndex + 1)).TxT = DirectCast(_textLines.Clone(), Reporting.LegendStructures.TextLineStructure)
+                _scatterPlot.Legend.ValueLabels2(_groupValues(CheckedList3.SelectedIndex + 1)).TxT = DirectCast(_textLines.Clone(), Reporting.LegendStructures.TextLineStructure)
             Case 30, 32
                 _scatterPlot.Legend.SymbolLabels(0).TxT = DirectCast(_textLines.Clone(), Reporting.LegendStructures.TextLineStructure)
             Case 31, 33
                 ' Here the position plus one is used directly as the SymbolLabels slot, with no
                 ' _sLabIndex lookup as in steps 41 and 42.
-                _scatterPlot.Legend.SymbolLabels(get_CheckedList2().SelectedIndex + 1).TxT = DirectCast(_textLines.Clone(), Reporting.LegendStructures.TextLineStructure)
+                _scatterPlot.Legend.SymbolLabels(CheckedList2.SelectedIndex + 1).TxT = DirectCast(_textLines.Clone(), Reporting.LegendStructures.TextLineStructure)
             Case 34
                 _scatterPlot.Legend.Label2 = DirectCast(_textLines.Clone(), Reporting.LegendStructures.TextLineStructure)
             Case 35, 36
                 ' Group label titles use the same GroupOrder lookup as steps 20 and 21, read from
                 ' the current selection in CheckedList4.
-                g = _scatterPlot.Legend.GroupOrder(get_CheckedList4().SelectedIndex + 1)
+                g = _scatterPlot.Legend.GroupOrder(CheckedList4.SelectedIndex + 1)
                 _scatterPlot.Legend.GroupLabels(g).Title = DirectCast(_textLines.Clone(), Reporting.LegendStructures.TextLineStructure)
             Case 37, 38
-                _scatterPlot.Legend.TextLabels(_groupIds(get_CheckedList1().SelectedIndex + 1)).Title = DirectCast(_textLines.Clone(), Reporting.LegendStructures.TextLineStructure)
+                _scatterPlot.Legend.TextLabels(_groupIds(CheckedList1.SelectedIndex + 1)).Title = DirectCast(_textLines.Clone(), Reporting.LegendStructures.TextLineStructure)
             Case 39, 40
-                _scatterPlot.Legend.ValueLabels2(_groupValues(get_CheckedList3().SelectedIndex + 1)).Title = DirectCast(_textLines.Clone(), Reporting.LegendStructures.TextLineStructure)
+                _scatterPlot.Legend.ValueLabels2(_groupValues(CheckedList3.SelectedIndex + 1)).Title = DirectCast(_textLines.Clone(), Reporting.LegendStructures.TextLineStructure)
             Case 41, 42
-                _scatterPlot.Legend.SymbolLabels(_sLabIndex(get_CheckedList2().SelectedIndex + 1)).Title = DirectCast(_textLines.Clone(), Reporting.LegendStructures.TextLineStructure)
+                _scatterPlot.Legend.SymbolLabels(_sLabIndex(CheckedList2.SelectedIndex + 1)).Title = DirectCast(_textLines.Clone(), Reporting.LegendStructures.TextLineStructure)
             Case 43
                 _scatterPlot.Legend.Fill = DirectCast(_fillSettings.Clone(), Reporting.LegendStructures.FillStructure)
             Case 44
@@ -347,10 +347,10 @@ Partial Public NotInheritable Class CFPlotFrm
                 _scatterPlot.Legend.Frame = DirectCast(_lineGroups.Clone(), Reporting.LegendStructures.LineGroupsStructure)
             Case 320
                 ' The Line slot is the CheckedList5 position plus one, read at reset time.
-                _scatterPlot.Line(get_CheckedList5().SelectedIndex + 1).Line = DirectCast(_lineGroups.Clone(), Reporting.LegendStructures.LineGroupsStructure)
+                _scatterPlot.Line(CheckedList5.SelectedIndex + 1).Line = DirectCast(_lineGroups.Clone(), Reporting.LegendStructures.LineGroupsStructure)
             Case 321
                 ' Comments slots are likewise one-based against the CheckedList7 selection.
-                _scatterPlot.Labs.Comments(get_CheckedList7().SelectedIndex + 1) = DirectCast(_textLines.Clone(), Reporting.LegendStructures.TextLineStructure)
+                _scatterPlot.Labs.Comments(CheckedList7.SelectedIndex + 1) = DirectCast(_textLines.Clone(), Reporting.LegendStructures.TextLineStructure)
             Case 322
                 Select Case _dataGroupCount
                     Case 0

@@ -111,27 +111,27 @@ Partial Public NotInheritable Class CFPlotFrm
         ' Button8 follows _seriesIndex, Button9 _lowerMajorMarks, Button122 _groupIndex and
         ' Button012 _itemIndex.
         If _seriesIndex = 0 Then
-            GetButton8().Enabled = False
+            Button8.Enabled = False
         Else
-            GetButton8().Enabled = True
+            Button8.Enabled = True
         End If
 
         If _lowerMajorMarks = 0 Then
-            GetButton9().Enabled = False
+            Button9.Enabled = False
         Else
-            GetButton9().Enabled = True
+            Button9.Enabled = True
         End If
 
         If _groupIndex = 0 Then
-            GetButton122().Enabled = False
+            Button122.Enabled = False
         Else
-            GetButton122().Enabled = True
+            Button122.Enabled = True
         End If
 
         If _itemIndex = 0 Then
-            GetButton012().Enabled = False
+            Button012.Enabled = False
         Else
-            GetButton012().Enabled = True
+            Button012.Enabled = True
         End If
 
     End Sub

@@ -35,10 +35,10 @@ Partial Public NotInheritable Class CFPlotFrm
 			AddHandler DottedRadio.CheckedChanged, AddressOf LegendPositionChanged
 			AddHandler DashedRadio.CheckedChanged, AddressOf LegendPositionChanged
 			AddHandler SolidRadio.CheckedChanged, AddressOf LegendPositionChanged
-			AddHandler GetRadioButton4().CheckedChanged, AddressOf LegendPositionChanged
-			AddHandler GetRadioButton3().CheckedChanged, AddressOf LegendPositionChanged
-			AddHandler GetRadioButton2().CheckedChanged, AddressOf LegendPositionChanged
-			AddHandler GetRadioButton1().CheckedChanged, AddressOf LegendPositionChanged
+			AddHandler RadioButton4.CheckedChanged, AddressOf LegendPositionChanged
+			AddHandler RadioButton3.CheckedChanged, AddressOf LegendPositionChanged
+			AddHandler RadioButton2.CheckedChanged, AddressOf LegendPositionChanged
+			AddHandler RadioButton1.CheckedChanged, AddressOf LegendPositionChanged
 		End If
 
 		' Inside 0 and 1 select two different radio sets for the same Position codes. A Position
@@ -73,13 +73,13 @@ Partial Public NotInheritable Class CFPlotFrm
 					Case 11
 						RightRadio.Checked = True
 					Case 13
-						GetRadioButton4().Checked = True
+						RadioButton4.Checked = True
 					Case 14
-						GetRadioButton3().Checked = True
+						RadioButton3.Checked = True
 					Case 15
-						GetRadioButton2().Checked = True
+						RadioButton2.Checked = True
 					Case 16
-						GetRadioButton1().Checked = True
+						RadioButton1.Checked = True
 				End Select
 			Case 1
 				Select Case _scatterPlot.Legend.Position
@@ -155,29 +155,29 @@ Partial Public NotInheritable Class CFPlotFrm
 				' Scale is the combo index plus one, so index 0 gives 1 and index 1 gives 2. With
 				' no selection (-1) it gives 0, which matches no case and leaves the controls as
 				' they were.
-				_scatterPlot.Axis(3).Scale = GetComboBox12().SelectedIndex + 1
+				_scatterPlot.Axis(3).Scale = ComboBox12.SelectedIndex + 1
 				' Both axes of the pair always share one scale.
-				_scatterPlot.Axis(2).Scale = GetComboBox12().SelectedIndex + 1
+				_scatterPlot.Axis(2).Scale = ComboBox12.SelectedIndex + 1
 				Select Case _scatterPlot.Axis(2).Scale
 					Case 1
-						GetPanel92().Enabled = False
+						Panel92.Enabled = False
 						BrowseButton.Enabled = True
 						ClearButton.Enabled = True
 					Case 2
-						GetPanel92().Enabled = True
+						Panel92.Enabled = True
 						BrowseButton.Enabled = False
 						ClearButton.Enabled = False
 				End Select
 			Case 1
-				_scatterPlot.Axis(0).Scale = GetComboBox03().SelectedIndex + 1
-				_scatterPlot.Axis(1).Scale = GetComboBox03().SelectedIndex + 1
+				_scatterPlot.Axis(0).Scale = ComboBox03.SelectedIndex + 1
+				_scatterPlot.Axis(1).Scale = ComboBox03.SelectedIndex + 1
 				Select Case _scatterPlot.Axis(1).Scale
 					Case 1
-						GetPanel032().Enabled = False
+						Panel032.Enabled = False
 						SaveButton.Enabled = True
 						CancelButton.Enabled = True
 					Case 2
-						GetPanel032().Enabled = True
+						Panel032.Enabled = True
 						SaveButton.Enabled = False
 						CancelButton.Enabled = False
 				End Select
@@ -224,7 +224,7 @@ Partial Public NotInheritable Class CFPlotFrm
 		AxisNames(29) = "Top Base method"
 		AxisNames(30) = "Plot Size/Location"
 
-		GetListBox02().Items.Clear()
+		ListBox02.Items.Clear()
 		' PaintListBoxOrder holds indexes into AxisNames. A shorter saved order is extended with
 		' its own indexes. For example, if UBound is 27, slots 28 to 30 get 28, 29 and 30, so new
 		' items appear last in their default order.
@@ -237,18 +237,18 @@ Partial Public NotInheritable Class CFPlotFrm
 		End If
 
 		For i = 0 To _scatterPlot.NumPaintListBoxOrder
-			j = GetListBox02().Items.Add(AxisNames(_scatterPlot.PaintListBoxOrder(i)))
+			j = ListBox02.Items.Add(AxisNames(_scatterPlot.PaintListBoxOrder(i)))
 		Next i
 
 		' m must be from -1 to 30.
-		GetListBox02().SelectedIndex = m
+		ListBox02.SelectedIndex = m
 
 	End Sub
 
 	Private Sub FillLegendEntryList(ByVal m As Integer)
 		Dim i As Integer
 
-		GetListBox01().Items.Clear()
+		ListBox01.Items.Clear()
 
 		' Lab(3) is assigned, so NumEntryOrder must be at least 3. Every EntryOrder value must be
 		' 0 to 3, because only those slots hold names.
@@ -259,10 +259,10 @@ Partial Public NotInheritable Class CFPlotFrm
 		Lab(3) = "Fourth Line"
 
 		For i = 0 To _scatterPlot.Legend.NumEntryOrder
-			Dim CI As Integer = GetListBox01().Items.Add(Lab(_scatterPlot.Legend.EntryOrder(i)))
+			Dim CI As Integer = ListBox01.Items.Add(Lab(_scatterPlot.Legend.EntryOrder(i)))
 		Next i
 
-		GetListBox01().SelectedIndex = m
+		ListBox01.SelectedIndex = m
 
 	End Sub
 
@@ -428,7 +428,7 @@ Partial Public NotInheritable Class CFPlotFrm
 				_exUpdateFlag = 0
 			End If
 			_minHeight = 0
-			GetPlotWorker().RunWorkerAsync(New Object() {_scatterPlot, _plotInput})
+			PlotWorker.RunWorkerAsync(New Object() {_scatterPlot, _plotInput})
 		Else
 			_minHeight = 1
 		End If

@@ -41,7 +41,7 @@ Partial Class CFPlotFrm
     Friend WithEvents ErrorRadio As RenlevoControls.RadioButtonNC
     Friend WithEvents SidePanel As RenlevoControls.PanelNC
     Friend WithEvents MaximumSpinBox2 As RenlevoControls.SpinBoxNC
-    Friend WithEvents ApplyButton As RenlevoControls.ButtonNC
+    Friend WithEvents ApplyButton As RenlevoControls.ButtonOrange
     Friend WithEvents FooterPanel2 As RenlevoControls.PanelNC
     Friend WithEvents HeaderPanel As RenlevoControls.PanelNC
     Friend WithEvents FooterRule As RenlevoControls.HeadingUnderline

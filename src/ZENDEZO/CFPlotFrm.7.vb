@@ -13,118 +13,118 @@ Namespace ZENDEZO
 			If Z = GetComboBox22().Name Then
 				' SelectedIndex is zero-based and _groupIds starts at 1, hence the +1; the caption
 				' goes to whichever title group is selected in CheckedList1.
-				_scatterPlot.Legend.TLab(_groupIds(get_CheckedList1().SelectedIndex + 1)).TxT.Text = CType(GetComboBox22(), System.Windows.Forms.ComboBox).Text
-			ElseIf Z = GetComboBox013().Name Then
-				_scatterPlot.Axis(0).Label.Text = CType(GetComboBox013(), System.Windows.Forms.ComboBox).Text
-			ElseIf Z = GetComboBox2().Name Then
-				_scatterPlot.Axis(1).Label.Text = CType(GetComboBox2(), System.Windows.Forms.ComboBox).Text
-			ElseIf Z = GetComboBox02().Name Then
-				_scatterPlot.Axis(2).Label.Text = CType(GetComboBox02(), System.Windows.Forms.ComboBox).Text
-			ElseIf Z = GetComboBox19().Name Then
-				_scatterPlot.Axis(3).Label.Text = CType(GetComboBox19(), System.Windows.Forms.ComboBox).Text
+				_scatterPlot.Legend.TLab(_groupIds(CheckedList1.SelectedIndex + 1)).TxT.Text = CType(GetComboBox22(), System.Windows.Forms.ComboBox).Text
+			ElseIf Z = ComboBox013.Name Then
+				_scatterPlot.Axis(0).Label.Text = CType(ComboBox013, System.Windows.Forms.ComboBox).Text
+			ElseIf Z = ComboBox2.Name Then
+				_scatterPlot.Axis(1).Label.Text = CType(ComboBox2, System.Windows.Forms.ComboBox).Text
+			ElseIf Z = ComboBox02.Name Then
+				_scatterPlot.Axis(2).Label.Text = CType(ComboBox02, System.Windows.Forms.ComboBox).Text
+			ElseIf Z = ComboBox19.Name Then
+				_scatterPlot.Axis(3).Label.Text = CType(ComboBox19, System.Windows.Forms.ComboBox).Text
 
 				'Titles
-			ElseIf Z = GetComboBoxNC31().Name Then
-				_scatterPlot.Labs.Title1(2).Text = CType(GetComboBoxNC31(), System.Windows.Forms.ComboBox).Text
-			ElseIf Z = GetComboBoxNC28().Name Then
-				_scatterPlot.Labs.Title2(2).Text = CType(GetComboBoxNC28(), System.Windows.Forms.ComboBox).Text
+			ElseIf Z = ComboBoxNC31.Name Then
+				_scatterPlot.Labs.Title1(2).Text = CType(ComboBoxNC31, System.Windows.Forms.ComboBox).Text
+			ElseIf Z = ComboBoxNC28.Name Then
+				_scatterPlot.Labs.Title2(2).Text = CType(ComboBoxNC28, System.Windows.Forms.ComboBox).Text
 
-			ElseIf Z = GetComboBoxNC27().Name Then
-				_scatterPlot.Labs.Title1(3).Text = CType(GetComboBoxNC27(), System.Windows.Forms.ComboBox).Text
-			ElseIf Z = GetComboBoxNC25().Name Then
-				_scatterPlot.Labs.Title2(3).Text = CType(GetComboBoxNC25(), System.Windows.Forms.ComboBox).Text
+			ElseIf Z = ComboBoxNC27.Name Then
+				_scatterPlot.Labs.Title1(3).Text = CType(ComboBoxNC27, System.Windows.Forms.ComboBox).Text
+			ElseIf Z = ComboBoxNC25.Name Then
+				_scatterPlot.Labs.Title2(3).Text = CType(ComboBoxNC25, System.Windows.Forms.ComboBox).Text
 
-			ElseIf Z = GetComboSlot18().Name Then
-				_scatterPlot.Labs.Title1(0).Text = CType(GetComboSlot18(), System.Windows.Forms.ComboBox).Text
-			ElseIf Z = GetComboSlot15().Name Then
-				_scatterPlot.Labs.Title2(0).Text = CType(GetComboSlot15(), System.Windows.Forms.ComboBox).Text
+			ElseIf Z = ComboSlot18.Name Then
+				_scatterPlot.Labs.Title1(0).Text = CType(ComboSlot18, System.Windows.Forms.ComboBox).Text
+			ElseIf Z = ComboSlot15.Name Then
+				_scatterPlot.Labs.Title2(0).Text = CType(ComboSlot15, System.Windows.Forms.ComboBox).Text
 
-			ElseIf Z = GetComboSlot10().Name Then
-				_scatterPlot.Labs.Title1(1).Text = CType(GetComboSlot10(), System.Windows.Forms.ComboBox).Text
-			ElseIf Z = GetComboSlot07().Name Then
-				_scatterPlot.Labs.Title2(1).Text = CType(GetComboSlot07(), System.Windows.Forms.ComboBox).Text
+			ElseIf Z = ComboSlot10.Name Then
+				_scatterPlot.Labs.Title1(1).Text = CType(ComboSlot10, System.Windows.Forms.ComboBox).Text
+			ElseIf Z = ComboSlot07.Name Then
+				_scatterPlot.Labs.Title2(1).Text = CType(ComboSlot07, System.Windows.Forms.ComboBox).Text
 
-			ElseIf Z = GetComboBoxNC18().Name Then
-				_scatterPlot.Legend.Label.Text = CType(GetComboBoxNC18(), System.Windows.Forms.ComboBox).Text
+			ElseIf Z = ComboBoxNC18.Name Then
+				_scatterPlot.Legend.Label.Text = CType(ComboBoxNC18, System.Windows.Forms.ComboBox).Text
 			ElseIf Z = ComboBoxTen().Name Then
 				_scatterPlot.Legend.Label2.Text = CType(ComboBoxTen(), System.Windows.Forms.ComboBox).Text
-			ElseIf Z = GetComboBox08().Name Then
+			ElseIf Z = ComboBox08.Name Then
 				' Reference limits are kept in pairs: axes 0 and 1 always share the same values,
 				' and so do axes 3 and 2. Edit both members of a pair together.
-				_scatterPlot.Axis(0).Ref.MaxHold = CType(GetComboBox08(), System.Windows.Forms.ComboBox).Text
+				_scatterPlot.Axis(0).Ref.MaxHold = CType(ComboBox08, System.Windows.Forms.ComboBox).Text
 				_scatterPlot.Axis(1).Ref.MaxHold = _scatterPlot.Axis(0).Ref.MaxHold
 				' Only reference-limit and axis-range edits set this flag; label, title,
 				' line-style and crossing edits leave it unchanged.
 				_exUpdateFlag = 1
-			ElseIf Z = GetComboBox09().Name Then
-				_scatterPlot.Axis(0).Ref.MinHold = CType(GetComboBox09(), System.Windows.Forms.ComboBox).Text
+			ElseIf Z = ComboBox09.Name Then
+				_scatterPlot.Axis(0).Ref.MinHold = CType(ComboBox09, System.Windows.Forms.ComboBox).Text
 				_scatterPlot.Axis(1).Ref.MinHold = _scatterPlot.Axis(0).Ref.MinHold
 				_exUpdateFlag = 1
-			ElseIf Z = GetComboBox06().Name Then
-				_scatterPlot.Axis(3).Ref.MaxHold = CType(GetComboBox06(), System.Windows.Forms.ComboBox).Text
+			ElseIf Z = ComboBox06.Name Then
+				_scatterPlot.Axis(3).Ref.MaxHold = CType(ComboBox06, System.Windows.Forms.ComboBox).Text
 				_scatterPlot.Axis(2).Ref.MaxHold = _scatterPlot.Axis(3).Ref.MaxHold
 				_exUpdateFlag = 1
-			ElseIf Z = GetComboBox07().Name Then
-				_scatterPlot.Axis(3).Ref.MinHold = CType(GetComboBox07(), System.Windows.Forms.ComboBox).Text
+			ElseIf Z = ComboBox07.Name Then
+				_scatterPlot.Axis(3).Ref.MinHold = CType(ComboBox07, System.Windows.Forms.ComboBox).Text
 				_scatterPlot.Axis(2).Ref.MinHold = _scatterPlot.Axis(3).Ref.MinHold
 				_exUpdateFlag = 1
 
-			ElseIf Z = GetComboBox122().Name Then
-				_scatterPlot.Axis(0).Ref.MaxLineStr = CType(GetComboBox122(), System.Windows.Forms.ComboBox).Text
+			ElseIf Z = ComboBox122.Name Then
+				_scatterPlot.Axis(0).Ref.MaxLineStr = CType(ComboBox122, System.Windows.Forms.ComboBox).Text
 				_scatterPlot.Axis(1).Ref.MaxLineStr = _scatterPlot.Axis(0).Ref.MaxLineStr
-			ElseIf Z = GetComboBox13().Name Then
-				_scatterPlot.Axis(0).Ref.MinLineStr = CType(GetComboBox13(), System.Windows.Forms.ComboBox).Text
+			ElseIf Z = ComboBox13.Name Then
+				_scatterPlot.Axis(0).Ref.MinLineStr = CType(ComboBox13, System.Windows.Forms.ComboBox).Text
 				_scatterPlot.Axis(1).Ref.MinLineStr = _scatterPlot.Axis(0).Ref.MinLineStr
-			ElseIf Z = GetComboBox10().Name Then
-				_scatterPlot.Axis(3).Ref.MaxLineStr = CType(GetComboBox10(), System.Windows.Forms.ComboBox).Text
+			ElseIf Z = ComboBox10.Name Then
+				_scatterPlot.Axis(3).Ref.MaxLineStr = CType(ComboBox10, System.Windows.Forms.ComboBox).Text
 				_scatterPlot.Axis(2).Ref.MaxLineStr = _scatterPlot.Axis(3).Ref.MaxLineStr
-			ElseIf Z = GetComboBox11().Name Then
-				_scatterPlot.Axis(3).Ref.MinLineStr = CType(GetComboBox11(), System.Windows.Forms.ComboBox).Text
+			ElseIf Z = ComboBox11.Name Then
+				_scatterPlot.Axis(3).Ref.MinLineStr = CType(ComboBox11, System.Windows.Forms.ComboBox).Text
 				_scatterPlot.Axis(2).Ref.MinLineStr = _scatterPlot.Axis(3).Ref.MinLineStr
 
-			ElseIf Z = GetComboBox17().Name Then
-				_scatterPlot.Axis(3).CrossesAxis = CType(GetComboBox17(), System.Windows.Forms.ComboBox).Text
-			ElseIf Z = GetComboBox16().Name Then
-				_scatterPlot.Axis(2).CrossesAxis = CType(GetComboBox16(), System.Windows.Forms.ComboBox).Text
+			ElseIf Z = ComboBox17.Name Then
+				_scatterPlot.Axis(3).CrossesAxis = CType(ComboBox17, System.Windows.Forms.ComboBox).Text
+			ElseIf Z = ComboBox16.Name Then
+				_scatterPlot.Axis(2).CrossesAxis = CType(ComboBox16, System.Windows.Forms.ComboBox).Text
 
-			ElseIf Z = GetComboBox14().Name Then
-				_scatterPlot.Axis(0).CrossesAxis = CType(GetComboBox14(), System.Windows.Forms.ComboBox).Text
-			ElseIf Z = GetComboBox15().Name Then
-				_scatterPlot.Axis(1).CrossesAxis = CType(GetComboBox15(), System.Windows.Forms.ComboBox).Text
+			ElseIf Z = ComboBox14.Name Then
+				_scatterPlot.Axis(0).CrossesAxis = CType(ComboBox14, System.Windows.Forms.ComboBox).Text
+			ElseIf Z = ComboBox15.Name Then
+				_scatterPlot.Axis(1).CrossesAxis = CType(ComboBox15, System.Windows.Forms.ComboBox).Text
 
-			ElseIf Z = GetSelectionBox5().Name Then
+			ElseIf Z = SelectionBox5.Name Then
 				' The flag is set before CDbl runs. Empty or non-numeric text makes CDbl throw,
 				' which leaves the flag at 1 and the range unchanged.
 				_exUpdateFlag = 1
-				_scatterPlot.Ex.XMin = CDbl(CType(GetSelectionBox5(), System.Windows.Forms.ComboBox).Text)
-			ElseIf Z = GetSelectionBox4().Name Then
+				_scatterPlot.Ex.XMin = CDbl(CType(SelectionBox5, System.Windows.Forms.ComboBox).Text)
+			ElseIf Z = SelectionBox4.Name Then
 				_exUpdateFlag = 1
-				_scatterPlot.Ex.XMax = CDbl(CType(GetSelectionBox4(), System.Windows.Forms.ComboBox).Text)
+				_scatterPlot.Ex.XMax = CDbl(CType(SelectionBox4, System.Windows.Forms.ComboBox).Text)
 
-			ElseIf Z = GetSelectionBox7().Name Then
+			ElseIf Z = SelectionBox7.Name Then
 				_exUpdateFlag = 1
-				_scatterPlot.Ex.YMin = CDbl(CType(GetSelectionBox7(), System.Windows.Forms.ComboBox).Text)
-			ElseIf Z = GetSelectionBox6().Name Then
+				_scatterPlot.Ex.YMin = CDbl(CType(SelectionBox7, System.Windows.Forms.ComboBox).Text)
+			ElseIf Z = SelectionBox6.Name Then
 				_exUpdateFlag = 1
-				_scatterPlot.Ex.YMax = CDbl(CType(GetSelectionBox6(), System.Windows.Forms.ComboBox).Text)
+				_scatterPlot.Ex.YMax = CDbl(CType(SelectionBox6, System.Windows.Forms.ComboBox).Text)
 
-			ElseIf Z = GetSelectionBox3().Name Then
-				_scatterPlot.GridLine1(0).Txt = CType(GetSelectionBox3(), System.Windows.Forms.ComboBox).Text
+			ElseIf Z = SelectionBox3.Name Then
+				_scatterPlot.GridLine1(0).Txt = CType(SelectionBox3, System.Windows.Forms.ComboBox).Text
 				' Any grid line text change rebuilds all extra lines from all four grid line
 				' settings. The legend is then rebuilt because it lists those lines.
 				Call Reporting.PlotFormFactory.BuildExtraLines(_scatterPlot.NumExtraLines, _scatterPlot.ExtraLines, _scatterPlot.ExtraLineAddEnds, _scatterPlot.GridLine1(0), _scatterPlot.GridLine2(0), _scatterPlot.GridLine1(1), _scatterPlot.GridLine2(1))
 				Call RebuildLegend()
-			ElseIf Z = GetComboBox18().Name Then
-				_scatterPlot.GridLine2(0).Txt = CType(GetComboBox18(), System.Windows.Forms.ComboBox).Text
+			ElseIf Z = ComboBox18.Name Then
+				_scatterPlot.GridLine2(0).Txt = CType(ComboBox18, System.Windows.Forms.ComboBox).Text
 				Call Reporting.PlotFormFactory.BuildExtraLines(_scatterPlot.NumExtraLines, _scatterPlot.ExtraLines, _scatterPlot.ExtraLineAddEnds, _scatterPlot.GridLine1(0), _scatterPlot.GridLine2(0), _scatterPlot.GridLine1(1), _scatterPlot.GridLine2(1))
 				Call RebuildLegend()
 
-			ElseIf Z = GetSelectionBox2().Name Then
-				_scatterPlot.GridLine1(1).Txt = CType(GetSelectionBox2(), System.Windows.Forms.ComboBox).Text
+			ElseIf Z = SelectionBox2.Name Then
+				_scatterPlot.GridLine1(1).Txt = CType(SelectionBox2, System.Windows.Forms.ComboBox).Text
 				Call Reporting.PlotFormFactory.BuildExtraLines(_scatterPlot.NumExtraLines, _scatterPlot.ExtraLines, _scatterPlot.ExtraLineAddEnds, _scatterPlot.GridLine1(0), _scatterPlot.GridLine2(0), _scatterPlot.GridLine1(1), _scatterPlot.GridLine2(1))
 				Call RebuildLegend()
-			ElseIf Z = GetSelectionBox1().Name Then
-				_scatterPlot.GridLine2(1).Txt = CType(GetSelectionBox1(), System.Windows.Forms.ComboBox).Text
+			ElseIf Z = SelectionBox1.Name Then
+				_scatterPlot.GridLine2(1).Txt = CType(SelectionBox1, System.Windows.Forms.ComboBox).Text
 				Call Reporting.PlotFormFactory.BuildExtraLines(_scatterPlot.NumExtraLines, _scatterPlot.ExtraLines, _scatterPlot.ExtraLineAddEnds, _scatterPlot.GridLine1(0), _scatterPlot.GridLine2(0), _scatterPlot.GridLine1(1), _scatterPlot.GridLine2(1))
 				Call RebuildLegend()
 
@@ -143,7 +143,7 @@ Namespace ZENDEZO
 			Dim Z As String
 			Z = CType(sender, System.Windows.Forms.CheckedListBox).Name
 
-			If Z = get_CheckedList4().Name Then
+			If Z = CheckedList4.Name Then
 				' GroupOrder maps the one-based list position to the GLab entry.
 				With _scatterPlot.Legend.GLab(_scatterPlot.Legend.GroupOrder(e.Index + 1))
 					If e.NewValue = CheckState.Unchecked Then
@@ -157,7 +157,7 @@ Namespace ZENDEZO
 					End If
 				End With
 				Call StartBackgroundRedraw()
-			ElseIf Z = get_CheckedList1().Name Then
+			ElseIf Z = CheckedList1.Name Then
 				Dim k As Integer
 				k = _groupIds(e.Index + 1)
 				' Indices outside 1 to NumTLab skip both the change and the redraw.
@@ -166,16 +166,16 @@ Namespace ZENDEZO
 						If e.NewValue = CheckState.Unchecked Then
 							.Show = 0
 							GetPanel35().Enabled = False
-							get_Panel4().Enabled = False
+							Panel4.Enabled = False
 						Else
 							.Show = 1
 							GetPanel35().Enabled = True
-							get_Panel4().Enabled = True
+							Panel4.Enabled = True
 						End If
 					End With
 					Call StartBackgroundRedraw()
 				End If
-			ElseIf Z = get_CheckedList3().Name Then
+			ElseIf Z = CheckedList3.Name Then
 				Dim k As Integer
 				k = _groupValues(e.Index + 1)
 				' Same range rule as the title groups, with the bound taken from NumVLab.
@@ -191,7 +191,7 @@ Namespace ZENDEZO
 					End With
 					Call StartBackgroundRedraw()
 				End If
-			ElseIf Z = get_CheckedList2().Name Then
+			ElseIf Z = CheckedList2.Name Then
 				Dim k As Integer
 				k = _sLabIndex(e.Index + 1)
 				' Same range rule, with the bound taken from NumSLab.
@@ -208,15 +208,15 @@ Namespace ZENDEZO
 					Call StartBackgroundRedraw()
 				End If
 
-			ElseIf Z = get_CheckedList5().Name Then
+			ElseIf Z = CheckedList5.Name Then
 				' Lines are indexed from 1, while list positions start at 0.
 				With _scatterPlot.Line(e.Index + 1)
 					If e.NewValue = CheckState.Unchecked Then
 						.Active = 0
-						get_ContentPanel().Enabled = False
+						ContentPanel.Enabled = False
 					Else
 						.Active = 1
-						get_ContentPanel().Enabled = True
+						ContentPanel.Enabled = True
 					End If
 				End With
 
@@ -224,7 +224,7 @@ Namespace ZENDEZO
 				' redraw.
 				Call FillLegendVerticalLabels(_scatterPlot.NumLines - 1)
 				Call StartBackgroundRedraw()
-			ElseIf Z = get_CheckedList6().Name Then
+			ElseIf Z = CheckedList6.Name Then
 				With _scatterPlot.ExtraSymbols.Ref(e.Index + 1)
 					If e.NewValue = CheckState.Unchecked Then
 						.Active = 0
@@ -238,7 +238,7 @@ Namespace ZENDEZO
 				' reapplied before the redraw.
 				Call ApplyLegendSymbols()
 				Call StartBackgroundRedraw()
-			ElseIf Z = get_CheckedList7().Name Then
+			ElseIf Z = CheckedList7.Name Then
 				With _scatterPlot.Labs.Comments(e.Index + 1)
 					If e.NewValue = CheckState.Unchecked Then
 						.Active = 0

@@ -24,81 +24,81 @@ Partial Public NotInheritable Class CFPlotFrm
 
                 ' Boxes are matched by Name, so each box's Name must be unique.
                 Select Case .Name
-                    Case get_RangeTextBox().Name
+                    Case RangeTextBox.Name
                         ' List positions start at 0 and plot entries at 1, so list position 2
                         ' edits entry 3.
-                        _scatterPlot.Line(get_CheckedList5().SelectedIndex + 1).X1 = get_RangeTextBox().Text
-                    Case get_XAxisTextBox().Name
-                        _scatterPlot.Line(get_CheckedList5().SelectedIndex + 1).X2 = get_XAxisTextBox().Text
-                    Case get_YAxisTextBox().Name
-                        _scatterPlot.Line(get_CheckedList5().SelectedIndex + 1).Y1 = get_YAxisTextBox().Text
-                    Case get_TitleTextBox().Name
-                        _scatterPlot.Line(get_CheckedList5().SelectedIndex + 1).Y2 = get_TitleTextBox().Text
+                        _scatterPlot.Line(CheckedList5.SelectedIndex + 1).X1 = RangeTextBox.Text
+                    Case XAxisTextBox.Name
+                        _scatterPlot.Line(CheckedList5.SelectedIndex + 1).X2 = XAxisTextBox.Text
+                    Case YAxisTextBox.Name
+                        _scatterPlot.Line(CheckedList5.SelectedIndex + 1).Y1 = YAxisTextBox.Text
+                    Case TitleTextBox.Name
+                        _scatterPlot.Line(CheckedList5.SelectedIndex + 1).Y2 = TitleTextBox.Text
                     Case GetTextBox01().Name
 
-                        _scatterPlot.Labs.Comments(get_CheckedList7().SelectedIndex + 1).Text = GetTextBox01().Text
+                        _scatterPlot.Labs.Comments(CheckedList7.SelectedIndex + 1).Text = GetTextBox01().Text
                         ' Keeps the list entry showing the same text as the label.
-                        get_CheckedList7().Items(get_CheckedList7().SelectedIndex) = GetTextBox01().Text
+                        CheckedList7.Items(CheckedList7.SelectedIndex) = GetTextBox01().Text
 
-                    Case GetTextBox03().Name
+                    Case TextBox03.Name
 
                         ' Only the location slot for the label's current LayType is changed.
-                        _scatterPlot.Labs.Comments(get_CheckedList7().SelectedIndex + 1).LocationV(_scatterPlot.Labs.Comments(get_CheckedList7().SelectedIndex + 1).LayType) = GetTextBox03().Text
+                        _scatterPlot.Labs.Comments(CheckedList7.SelectedIndex + 1).LocationV(_scatterPlot.Labs.Comments(CheckedList7.SelectedIndex + 1).LayType) = TextBox03.Text
 
-                    Case GetTextBox02().Name
+                    Case TextBox02.Name
 
-                        _scatterPlot.Labs.Comments(get_CheckedList7().SelectedIndex + 1).LocationH(_scatterPlot.Labs.Comments(get_CheckedList7().SelectedIndex + 1).LayType) = GetTextBox02().Text
+                        _scatterPlot.Labs.Comments(CheckedList7.SelectedIndex + 1).LocationH(_scatterPlot.Labs.Comments(CheckedList7.SelectedIndex + 1).LayType) = TextBox02.Text
 
-                    Case GetTextBox05().Name
-                        nSymbol = get_CheckedList6().SelectedIndex + 1
+                    Case TextBox05.Name
+                        nSymbol = CheckedList6.SelectedIndex + 1
 
-                        _scatterPlot.ExtraSymbols.Ref(nSymbol).LocationX = GetTextBox05().Text
+                        _scatterPlot.ExtraSymbols.Ref(nSymbol).LocationX = TextBox05.Text
 
-                    Case GetTextBox04().Name
+                    Case TextBox04.Name
 
-                        nSymbol = get_CheckedList6().SelectedIndex + 1
+                        nSymbol = CheckedList6.SelectedIndex + 1
 
-                        _scatterPlot.ExtraSymbols.Ref(nSymbol).LocationY = GetTextBox04().Text
+                        _scatterPlot.ExtraSymbols.Ref(nSymbol).LocationY = TextBox04.Text
 
-                    Case GetTextBox06().Name
+                    Case TextBox06.Name
 
                         ' GroupOrder maps the list position to the group number, because the list
                         ' order can differ from the group numbering.
-                        nGroup = _scatterPlot.Legend.GroupOrder(get_CheckedList4().SelectedIndex + 1)
-                        _scatterPlot.Legend.GLab(nGroup).TxT.Text = GetTextBox06().Text
+                        nGroup = _scatterPlot.Legend.GroupOrder(CheckedList4.SelectedIndex + 1)
+                        _scatterPlot.Legend.GLab(nGroup).TxT.Text = TextBox06.Text
 
                     Case TextBoxOne().Name
 
-                        _scatterPlot.Legend.TLab(_groupIds(get_CheckedList1().SelectedIndex + 1)).CombiningText = TextBoxOne().Text
+                        _scatterPlot.Legend.TLab(_groupIds(CheckedList1.SelectedIndex + 1)).CombiningText = TextBoxOne().Text
 
-                    Case GetTextBox1().Name
+                    Case TextBox1.Name
 
-                        _scatterPlot.Legend.VLab(_groupValues(get_CheckedList3().SelectedIndex + 1)).TxT.Text = GetTextBox1().Text
+                        _scatterPlot.Legend.VLab(_groupValues(CheckedList3.SelectedIndex + 1)).TxT.Text = TextBox1.Text
 
-                    Case GetTextBox2().Name
+                    Case TextBox2.Name
 
-                        _scatterPlot.Legend.SLab(_sLabIndex(get_CheckedList2().SelectedIndex + 1)).TxT.Text = GetTextBox2().Text
+                        _scatterPlot.Legend.SLab(_sLabIndex(CheckedList2.SelectedIndex + 1)).TxT.Text = TextBox2.Text
 
-                    Case get_TextBox1().Name
+                    Case TextBox1.Name
 
-                        nGroup = _scatterPlot.Legend.GroupOrder(get_CheckedList4().SelectedIndex + 1)
-                        _scatterPlot.Legend.GLab(nGroup).Title.Text = get_TextBox1().Text
+                        nGroup = _scatterPlot.Legend.GroupOrder(CheckedList4.SelectedIndex + 1)
+                        _scatterPlot.Legend.GLab(nGroup).Title.Text = TextBox1.Text
 
-                    Case get_TextBox2().Name
+                    Case TextBox2.Name
 
-                        _scatterPlot.Legend.TLab(_groupIds(get_CheckedList1().SelectedIndex + 1)).Title.Text = get_TextBox2().Text
+                        _scatterPlot.Legend.TLab(_groupIds(CheckedList1.SelectedIndex + 1)).Title.Text = TextBox2.Text
 
-                    Case get_TextBox3().Name
+                    Case TextBox3.Name
 
-                        _scatterPlot.Legend.VLab(_groupValues(get_CheckedList3().SelectedIndex + 1)).Title.Text = get_TextBox3().Text
+                        _scatterPlot.Legend.VLab(_groupValues(CheckedList3.SelectedIndex + 1)).Title.Text = TextBox3.Text
 
-                    Case get_TextBox4().Name
+                    Case TextBox4.Name
 
-                        _scatterPlot.Legend.SLab(_sLabIndex(get_CheckedList2().SelectedIndex + 1)).Title.Text = get_TextBox4().Text
+                        _scatterPlot.Legend.SLab(_sLabIndex(CheckedList2.SelectedIndex + 1)).Title.Text = TextBox4.Text
 
                     Case Else
                         ' Any other box stores nothing and only refreshes the group label list.
-                        nGroup = _scatterPlot.Legend.GroupOrder(get_CheckedList4().SelectedIndex + 1)
+                        nGroup = _scatterPlot.Legend.GroupOrder(CheckedList4.SelectedIndex + 1)
                         FillGroupLabelList(nGroup)
                 End Select
 

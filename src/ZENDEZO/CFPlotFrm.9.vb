@@ -28,47 +28,47 @@ Partial Public NotInheritable Class CFPlotFrm
                 ' Cases are tested in order and only the first match runs, so a duplicate Name
                 ' would reach only the earlier case. A name that matches no case still goes on to
                 ' the redraw.
-                Case GetSpinSplineDerivatives().Name
+                Case SpinSplineDerivatives.Name
                     ' The spin value is stored minus one, e.g. a spin at 3 is saved as 2. The same
                     ' applies to the Loess polynomial order below.
-                    _scatterPlot.Spline.Option1 = CInt(GetSpinSplineDerivatives().Value - 1)
-                Case GetSpinLoessPolyOrder().Name
-                    _scatterPlot.Loess.Option2 = CInt(GetSpinLoessPolyOrder().Value - 1)
-                Case get_StepSpinBox2().Name
-                    _scatterPlot.Loess.Option1 = CInt(get_StepSpinBox2().Value)
-                Case get_MaximumSpinBox().Name
-                    _scatterPlot.Loess.Option3 = CInt(get_MaximumSpinBox().Value)
-                Case get_DecimalSpinBox().Name
-                    _scatterPlot.Loess.NumCalcs = CInt(get_DecimalSpinBox().Value)
+                    _scatterPlot.Spline.Option1 = CInt(SpinSplineDerivatives.Value - 1)
+                Case SpinLoessPolyOrder.Name
+                    _scatterPlot.Loess.Option2 = CInt(SpinLoessPolyOrder.Value - 1)
+                Case StepSpinBox2.Name
+                    _scatterPlot.Loess.Option1 = CInt(StepSpinBox2.Value)
+                Case MaximumSpinBox.Name
+                    _scatterPlot.Loess.Option3 = CInt(MaximumSpinBox.Value)
+                Case DecimalSpinBox.Name
+                    _scatterPlot.Loess.NumCalcs = CInt(DecimalSpinBox.Value)
                 ' One spin sets the count for three smoothers at once, so CLInd, Spline and
                 ' MedSmooth always share this value.
-                Case get_MinimumSpinBox().Name
-                    _scatterPlot.CLInd.NumCalcs = CInt(get_MinimumSpinBox().Value)
-                    _scatterPlot.Spline.NumCalcs = CInt(get_MinimumSpinBox().Value)
-                    _scatterPlot.MedSmooth.NumCalcs = CInt(get_MinimumSpinBox().Value)
-                Case GetSpinAlphaPL().Name
+                Case MinimumSpinBox.Name
+                    _scatterPlot.CLInd.NumCalcs = CInt(MinimumSpinBox.Value)
+                    _scatterPlot.Spline.NumCalcs = CInt(MinimumSpinBox.Value)
+                    _scatterPlot.MedSmooth.NumCalcs = CInt(MinimumSpinBox.Value)
+                Case SpinAlphaPL.Name
                     ' Alpha is kept as a Double. The other settings go through CInt, which rounds
                     ' half to even, e.g. 2.5 becomes 2.
-                    _scatterPlot.CLInd.Alpha = CDbl(GetSpinAlphaPL().Value)
-                Case GetSpinBox01().Name
+                    _scatterPlot.CLInd.Alpha = CDbl(SpinAlphaPL.Value)
+                Case SpinBox01.Name
                     ' SelectedIndex is zero based and Comments is reached one higher. With no
                     ' selection (-1) this lands on entry 0. The value is kept per LayType, so each
                     ' layout holds its own rotation.
-                    With _scatterPlot.Labs.Comments(get_CheckedList7().SelectedIndex + 1)
-                        .Rotation(.LayType) = CInt(GetSpinBox01().Value)
+                    With _scatterPlot.Labs.Comments(CheckedList7.SelectedIndex + 1)
+                        .Rotation(.LayType) = CInt(SpinBox01.Value)
                     End With
-                Case GetSpinBox02().Name
-                    With _scatterPlot.Labs.Comments(get_CheckedList7().SelectedIndex + 1)
-                        .ShiftV(.LayType) = CInt(GetSpinBox02().Value)
+                Case SpinBox02.Name
+                    With _scatterPlot.Labs.Comments(CheckedList7.SelectedIndex + 1)
+                        .ShiftV(.LayType) = CInt(SpinBox02.Value)
                     End With
-                Case GetSpinBox03().Name
-                    With _scatterPlot.Labs.Comments(get_CheckedList7().SelectedIndex + 1)
-                        .ShiftH(.LayType) = CInt(GetSpinBox03().Value)
+                Case SpinBox03.Name
+                    With _scatterPlot.Labs.Comments(CheckedList7.SelectedIndex + 1)
+                        .ShiftH(.LayType) = CInt(SpinBox03.Value)
                     End With
-                Case get_WidthSpinBox().Name
-                    _scatterPlot.PD.DataWidth = CInt(get_WidthSpinBox().Value)
-                Case get_HeightSpinBox().Name
-                    _scatterPlot.PD.DataHeight = CInt(get_HeightSpinBox().Value)
+                Case WidthSpinBox.Name
+                    _scatterPlot.PD.DataWidth = CInt(WidthSpinBox.Value)
+                Case HeightSpinBox.Name
+                    _scatterPlot.PD.DataHeight = CInt(HeightSpinBox.Value)
                 Case SpinBoxSix().Name
                     ' Legend margins are tied to controls by name, not by position: SpinBoxSix
                     ' goes to slot 0 and SpinBoxThree to slot 3.
@@ -81,26 +81,26 @@ Partial Public NotInheritable Class CFPlotFrm
                     _scatterPlot.Legend.MarginInside(3) = CInt(SpinBoxThree().Value)
                 Case SpinBoxTwo().Name
                     _scatterPlot.Legend.MarginInsideBetweenColumns = CInt(SpinBoxTwo().Value)
-                Case get_SpinBox4().Name
-                    _scatterPlot.Legend.MarginBetweenRowSections = CInt(get_SpinBox4().Value)
+                Case SpinBox4.Name
+                    _scatterPlot.Legend.MarginBetweenRowSections = CInt(SpinBox4.Value)
                 Case SpinBoxNine().Name
                     _scatterPlot.Legend.MarginInsideBetweenSymText = CInt(SpinBoxNine().Value)
-                Case get_ValueSpinBox().Name
-                    _scatterPlot.Legend.Margin(0) = CInt(get_ValueSpinBox().Value)
-                Case GetSpinBox6().Name
-                    _scatterPlot.Legend.Margin(1) = CInt(GetSpinBox6().Value)
-                Case GetSpinBox7().Name
-                    _scatterPlot.Legend.Margin(2) = CInt(GetSpinBox7().Value)
+                Case ValueSpinBox.Name
+                    _scatterPlot.Legend.Margin(0) = CInt(ValueSpinBox.Value)
+                Case SpinBox6.Name
+                    _scatterPlot.Legend.Margin(1) = CInt(SpinBox6.Value)
+                Case SpinBox7.Name
+                    _scatterPlot.Legend.Margin(2) = CInt(SpinBox7.Value)
                 Case SpinBoxOne().Name
                     _scatterPlot.Legend.Margin(3) = CInt(SpinBoxOne().Value)
-                Case GetSpinBox4().Name
-                    _scatterPlot.Legend.SpacingAfter = CInt(GetSpinBox4().Value)
-                Case GetSpinBox5().Name
-                    _scatterPlot.Legend.SpacingBefore = CInt(GetSpinBox5().Value)
-                Case get_StepSpinBox().Name
-                    _scatterPlot.Legend.ShiftV = CInt(get_StepSpinBox().Value)
-                Case get_MaxSpinBox().Name
-                    _scatterPlot.Legend.ShiftH = CInt(get_MaxSpinBox().Value)
+                Case SpinBox4.Name
+                    _scatterPlot.Legend.SpacingAfter = CInt(SpinBox4.Value)
+                Case SpinBox5.Name
+                    _scatterPlot.Legend.SpacingBefore = CInt(SpinBox5.Value)
+                Case StepSpinBox.Name
+                    _scatterPlot.Legend.ShiftV = CInt(StepSpinBox.Value)
+                Case MaxSpinBox.Name
+                    _scatterPlot.Legend.ShiftH = CInt(MaxSpinBox.Value)
 
 
                 Case SpinBoxEight().Name
@@ -112,95 +112,95 @@ Partial Public NotInheritable Class CFPlotFrm
                 Case SpinBoxSeven().Name
                     ' _sLabIndex turns the list position (plus one) into the SLab index, so list
                     ' order and SLab order may differ.
-                    With _scatterPlot.Legend.SLab(_sLabIndex(get_CheckedList2().SelectedIndex + 1))
+                    With _scatterPlot.Legend.SLab(_sLabIndex(CheckedList2.SelectedIndex + 1))
                         .SymbolSize = CInt(SpinBoxSeven().Value)
                     End With
-                Case GetSpinBox04().Name
+                Case SpinBox04.Name
                     With _scatterPlot.Legend.GLab(0)
-                        .SymbolSize = CInt(GetSpinBox04().Value)
+                        .SymbolSize = CInt(SpinBox04.Value)
                     End With
-                Case get_MaximumSpinBox2().Name
+                Case MaximumSpinBox2.Name
                     Dim K As Integer
                     ' GroupOrder maps the displayed position to the GLab index, so the list can be
                     ' reordered without moving the stored labels.
-                    K = _scatterPlot.Legend.GroupOrder(get_CheckedList4().SelectedIndex + 1)
+                    K = _scatterPlot.Legend.GroupOrder(CheckedList4.SelectedIndex + 1)
                     With _scatterPlot.Legend.GLab(K)
-                        .SymbolSize = CInt(get_MaximumSpinBox2().Value)
+                        .SymbolSize = CInt(MaximumSpinBox2.Value)
                     End With
                 Case SpinBoxTen().Name
                     Dim K As Integer
-                    K = _scatterPlot.Legend.GroupOrder(get_CheckedList4().SelectedIndex + 1)
+                    K = _scatterPlot.Legend.GroupOrder(CheckedList4.SelectedIndex + 1)
                     With _scatterPlot.Legend.GLab(K)
                         .VerticalSpace = CInt(SpinBoxTen().Value)
                     End With
-                Case get_SpinBox1().Name
+                Case SpinBox1.Name
                     ' _groupIds maps the list position to the TLab index, just as _groupValues
                     ' does for VLab.
-                    With _scatterPlot.Legend.TLab(_groupIds(get_CheckedList1().SelectedIndex + 1))
-                        .VerticalSpace = CInt(get_SpinBox1().Value)
+                    With _scatterPlot.Legend.TLab(_groupIds(CheckedList1.SelectedIndex + 1))
+                        .VerticalSpace = CInt(SpinBox1.Value)
                     End With
-                Case get_SpinBox2().Name
-                    With _scatterPlot.Legend.VLab(_groupValues(get_CheckedList3().SelectedIndex + 1))
-                        .VerticalSpace = CInt(get_SpinBox2().Value)
+                Case SpinBox2.Name
+                    With _scatterPlot.Legend.VLab(_groupValues(CheckedList3.SelectedIndex + 1))
+                        .VerticalSpace = CInt(SpinBox2.Value)
                     End With
-                Case get_SpinBox3().Name
-                    With _scatterPlot.Legend.SLab(_sLabIndex(get_CheckedList2().SelectedIndex + 1))
-                        .VerticalSpace = CInt(get_SpinBox3().Value)
+                Case SpinBox3.Name
+                    With _scatterPlot.Legend.SLab(_sLabIndex(CheckedList2.SelectedIndex + 1))
+                        .VerticalSpace = CInt(SpinBox3.Value)
                     End With
-                Case GetSpinBox20().Name
+                Case SpinBox20.Name
                     With _scatterPlot.Legend.TLab(0)
-                        .Width = CInt(GetSpinBox20().Value)
+                        .Width = CInt(SpinBox20.Value)
                     End With
-                Case GetSpinBox12().Name
-                    With _scatterPlot.Legend.TLab(_groupIds(get_CheckedList1().SelectedIndex + 1))
-                        .Width = CInt(GetSpinBox12().Value)
+                Case SpinBox12.Name
+                    With _scatterPlot.Legend.TLab(_groupIds(CheckedList1.SelectedIndex + 1))
+                        .Width = CInt(SpinBox12.Value)
                     End With
-                Case GetSpinBox18().Name
+                Case SpinBox18.Name
                     With _scatterPlot.Legend.TLab(0)
-                        .Length = CInt(GetSpinBox18().Value)
+                        .Length = CInt(SpinBox18.Value)
                     End With
-                Case GetSpinBox15().Name
-                    With _scatterPlot.Legend.TLab(_groupIds(get_CheckedList1().SelectedIndex + 1))
-                        .Length = CInt(GetSpinBox15().Value)
+                Case SpinBox15.Name
+                    With _scatterPlot.Legend.TLab(_groupIds(CheckedList1.SelectedIndex + 1))
+                        .Length = CInt(SpinBox15.Value)
                     End With
-                Case GetSpinBox2().Name
+                Case SpinBox2.Name
                     With _scatterPlot.Legend.VLab(0)
-                        .Width = CInt(GetSpinBox2().Value)
+                        .Width = CInt(SpinBox2.Value)
                     End With
-                Case GetSpinBox54().Name
-                    With _scatterPlot.Legend.VLab(_groupValues(get_CheckedList3().SelectedIndex + 1))
-                        .Width = CInt(GetSpinBox54().Value)
+                Case SpinBox54.Name
+                    With _scatterPlot.Legend.VLab(_groupValues(CheckedList3.SelectedIndex + 1))
+                        .Width = CInt(SpinBox54.Value)
                     End With
-                Case GetSpinBox3().Name
+                Case SpinBox3.Name
                     With _scatterPlot.Legend.VLab(0)
-                        .Length = CInt(GetSpinBox3().Value)
+                        .Length = CInt(SpinBox3.Value)
                     End With
-                Case GetSpinBox52().Name
-                    With _scatterPlot.Legend.VLab(_groupValues(get_CheckedList3().SelectedIndex + 1))
-                        .Length = CInt(GetSpinBox52().Value)
+                Case SpinBox52.Name
+                    With _scatterPlot.Legend.VLab(_groupValues(CheckedList3.SelectedIndex + 1))
+                        .Length = CInt(SpinBox52.Value)
                     End With
-                Case GetSpinSlot28().Name
-                    _scatterPlot.PD.Margin(2) = CInt(GetSpinSlot28().Value)
-                Case GetSpinSlot29().Name
-                    _scatterPlot.PD.Margin(3) = CInt(GetSpinSlot29().Value)
-                Case GetSpinSlot31().Name
-                    _scatterPlot.PD.Margin(0) = CInt(GetSpinSlot31().Value)
-                Case GetSpinSlot30().Name
-                    _scatterPlot.PD.Margin(1) = CInt(GetSpinSlot30().Value)
-                Case GetSpinBoxSlot52().Name
-                    _scatterPlot.PD.BackgroundTransparency = CInt(GetSpinBoxSlot52().Value)
-                Case GetSpinBoxSlot51().Name
-                    _scatterPlot.PD.InteriorTransparency = CInt(GetSpinBoxSlot51().Value)
-                Case get_MinSpinBox().Name
-                    _scatterPlot.Legend.Transparency = CInt(get_MinSpinBox().Value)
-                Case get_MinimumSpinBox2().Name
+                Case SpinSlot28.Name
+                    _scatterPlot.PD.Margin(2) = CInt(SpinSlot28.Value)
+                Case SpinSlot29.Name
+                    _scatterPlot.PD.Margin(3) = CInt(SpinSlot29.Value)
+                Case SpinSlot31.Name
+                    _scatterPlot.PD.Margin(0) = CInt(SpinSlot31.Value)
+                Case SpinSlot30.Name
+                    _scatterPlot.PD.Margin(1) = CInt(SpinSlot30.Value)
+                Case SpinBoxSlot52.Name
+                    _scatterPlot.PD.BackgroundTransparency = CInt(SpinBoxSlot52.Value)
+                Case SpinBoxSlot51.Name
+                    _scatterPlot.PD.InteriorTransparency = CInt(SpinBoxSlot51.Value)
+                Case MinSpinBox.Name
+                    _scatterPlot.Legend.Transparency = CInt(MinSpinBox.Value)
+                Case MinimumSpinBox2.Name
                     ' Marks that the Ex group or point count changed. Every other setting leaves
                     ' the flag unchanged.
                     _exUpdateFlag = 1
-                    _scatterPlot.Ex.NumGroups = CInt(get_MinimumSpinBox2().Value)
-                Case GetNumberSpinner1().Name
+                    _scatterPlot.Ex.NumGroups = CInt(MinimumSpinBox2.Value)
+                Case NumberSpinner1.Name
                     _exUpdateFlag = 1
-                    _scatterPlot.Ex.NumPointsPerGroup = CInt(GetNumberSpinner1().Value)
+                    _scatterPlot.Ex.NumPointsPerGroup = CInt(NumberSpinner1.Value)
             End Select
 
             StartBackgroundRedraw()

@@ -2,11 +2,8 @@ Namespace ZENDEZO
 Partial Class CFPlotFrm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents _panel46 As RenlevoControls.PanelNC
-    Friend WithEvents _panel44 As RenlevoControls.PanelNC
     Friend WithEvents _checkDataLinesRight As RenlevoControls.CheckBoxNC
     Friend WithEvents _checkDataLinesBottom As RenlevoControls.CheckBoxNC
-    Friend WithEvents _panelNC7 As RenlevoControls.PanelNC
     Friend WithEvents _btnLeftAxisLabelFont As RenlevoControls.ButtonNC
     Friend WithEvents _comboLeftLabel As RenlevoControls.ComboBoxNC
     Friend WithEvents _btnTopAxisLabelFont As RenlevoControls.ButtonNC
@@ -14,7 +11,6 @@ Partial Class CFPlotFrm
     Friend WithEvents _checkBottomLabel As RenlevoControls.CheckBoxNC
     Friend WithEvents _checkRightLabel As RenlevoControls.CheckBoxNC
     Friend WithEvents _checkLeftLabel As RenlevoControls.CheckBoxNC
-    Friend WithEvents _panel50 As RenlevoControls.PanelNC
     Friend WithEvents _checkRightLine As RenlevoControls.CheckBoxNC
     Friend WithEvents _checkLeftLine As RenlevoControls.CheckBoxNC
     Friend WithEvents _btnTopMinorTick As RenlevoControls.ButtonNC
@@ -48,7 +44,6 @@ Partial Class CFPlotFrm
     Friend WithEvents _checkMinorTicksBottom As RenlevoControls.CheckBoxNC
     Friend WithEvents _checkMinorTicksTop As RenlevoControls.CheckBoxNC
     Friend WithEvents _checkTopLabel As RenlevoControls.CheckBoxNC
-    Friend WithEvents _panelNC19 As RenlevoControls.PanelNC
     Friend WithEvents _btnLeftAxisLine As RenlevoControls.SplitButton
     Friend WithEvents _btnBottomAxisLine As RenlevoControls.SplitButton
     Friend WithEvents _btnLine2Vert As RenlevoControls.SplitButton
