@@ -102,14 +102,14 @@ Partial Public NotInheritable Class PieChartFrm
         ' The four spacing buttons follow the flags, so a pair with nothing active, or with Scale
         ' 2, cannot be edited.
         If _majorAxis23Flag = 0 Then
-            GetButtonNC82().Enabled = False
+            ButtonNC82.Enabled = False
         Else
-            GetButtonNC82().Enabled = True
+            ButtonNC82.Enabled = True
         End If
         If _majorAxis01Flag = 0 Then
-            GetButtonNC84().Enabled = False
+            ButtonNC84.Enabled = False
         Else
-            GetButtonNC84().Enabled = True
+            ButtonNC84.Enabled = True
         End If
         If _minorAxis23Flag = 0 Then
             Button01.Enabled = False

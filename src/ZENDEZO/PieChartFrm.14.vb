@@ -138,31 +138,31 @@ Partial Public NotInheritable Class PieChartFrm
 
     Private Sub SyncLegendRadioButtons()
         If _isLoaded = False Then
-            AddHandler GetRadioButtonThirteenth().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonTwelfth().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonEleventh().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonFourth().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonFirst().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonTwentyFirst().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonTwentieth().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonSeventh().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonThird().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonNineteenth().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonEighteenth().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonSeventeenth().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonSixth().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonSecond().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonSixteenth().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonFifteenth().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonFourteenth().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonFifth().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonTenth().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonNinth().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonEighth().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton4().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton3().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton2().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton1().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonThirteenth.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonTwelfth.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonEleventh.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonFourth.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonFirst.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonTwentyFirst.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonTwentieth.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonSeventh.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonThird.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonNineteenth.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonEighteenth.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonSeventeenth.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonSixth.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonSecond.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonSixteenth.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonFifteenth.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonFourteenth.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonFifth.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonTenth.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonNinth.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonEighth.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton4.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton3.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton2.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton1.CheckedChanged, AddressOf LegendPositionChanged
         End If
 
         ' Inside picks one of two radio sets: 0 uses the first set and 1 the second. Any other
@@ -174,75 +174,75 @@ Partial Public NotInheritable Class PieChartFrm
                 ' Tenth and 6 checks Fourth, so match each case by its number.
                 Select Case _pieChart.Legend.Position
                     Case 0
-                        GetRadioButtonThirteenth().Checked = True
+                        RadioButtonThirteenth.Checked = True
                     Case 1
-                        GetRadioButtonTwelfth().Checked = True
+                        RadioButtonTwelfth.Checked = True
                     Case 2
-                        GetRadioButtonEleventh().Checked = True
+                        RadioButtonEleventh.Checked = True
                     Case 3
-                        GetRadioButtonTenth().Checked = True
+                        RadioButtonTenth.Checked = True
                     Case 4
-                        GetRadioButtonNinth().Checked = True
+                        RadioButtonNinth.Checked = True
                     Case 5
-                        GetRadioButtonEighth().Checked = True
+                        RadioButtonEighth.Checked = True
                     Case 6
-                        GetRadioButtonFourth().Checked = True
+                        RadioButtonFourth.Checked = True
                     Case 7
-                        GetRadioButtonThird().Checked = True
+                        RadioButtonThird.Checked = True
                     Case 8
-                        GetRadioButtonSecond().Checked = True
+                        RadioButtonSecond.Checked = True
                     Case 9
-                        GetRadioButtonSeventh().Checked = True
+                        RadioButtonSeventh.Checked = True
                     Case 10
-                        GetRadioButtonSixth().Checked = True
+                        RadioButtonSixth.Checked = True
                     Case 11
-                        GetRadioButtonFifth().Checked = True
+                        RadioButtonFifth.Checked = True
                     Case 13
-                        GetRadioButton4().Checked = True
+                        RadioButton4.Checked = True
                     Case 14
-                        GetRadioButton3().Checked = True
+                        RadioButton3.Checked = True
                     Case 15
-                        GetRadioButton2().Checked = True
+                        RadioButton2.Checked = True
                     Case 16
-                        GetRadioButton1().Checked = True
+                        RadioButton1.Checked = True
 
                 End Select
             Case 1
                 Select Case _pieChart.Legend.Position
                     Case 0
-                        GetRadioButtonFirst().Checked = True
+                        RadioButtonFirst.Checked = True
                     Case 1
-                        GetRadioButtonTwentyFirst().Checked = True
+                        RadioButtonTwentyFirst.Checked = True
                     Case 2
-                        GetRadioButtonTwentieth().Checked = True
+                        RadioButtonTwentieth.Checked = True
                     Case 3
-                        GetRadioButtonSixteenth().Checked = True
+                        RadioButtonSixteenth.Checked = True
                     Case 4
-                        GetRadioButtonFifteenth().Checked = True
+                        RadioButtonFifteenth.Checked = True
                     Case 5
-                        GetRadioButtonFourteenth().Checked = True
+                        RadioButtonFourteenth.Checked = True
                     Case 7
-                        GetRadioButtonNineteenth().Checked = True
+                        RadioButtonNineteenth.Checked = True
                     Case 12
-                        GetRadioButtonEighteenth().Checked = True
+                        RadioButtonEighteenth.Checked = True
                     Case 10
-                        GetRadioButtonSeventeenth().Checked = True
+                        RadioButtonSeventeenth.Checked = True
                 End Select
         End Select
     End Sub
     Private Sub BindLabelRotationRadios()
         If _isLoaded = False Then
-            AddHandler GetRadioButton54().CheckedChanged, AddressOf OnLabelRotationChanged
-            AddHandler GetRadioButton52().CheckedChanged, AddressOf OnLabelRotationChanged
+            AddHandler RadioButton54.CheckedChanged, AddressOf OnLabelRotationChanged
+            AddHandler RadioButton52.CheckedChanged, AddressOf OnLabelRotationChanged
         End If
 
         ' The rotation type is read from element 1 of GLab only. A value other than 0 or 1 leaves
         ' both radios unchanged.
         Select Case _pieChart.LegendLabelsOut.GLab(1).TxT.CustomRotationType
             Case 0
-                GetRadioButton54().Checked = True
+                RadioButton54.Checked = True
             Case 1
-                GetRadioButton52().Checked = True
+                RadioButton52.Checked = True
         End Select
     End Sub
     Private Sub SetTextBoxText(ByVal index As Integer, ByRef txt As TextBoxNC, ByVal ofVal As String)
@@ -275,30 +275,30 @@ Partial Public NotInheritable Class PieChartFrm
         ' panel is enabled only while the group is shown.
         If chk = False Then
             gr(index).Show = 0
-            GetPanel3().Enabled = False
+            Panel3.Enabled = False
         Else
             gr(index).Show = 1
-            GetPanel3().Enabled = True
+            Panel3.Enabled = True
         End If
 
         ' From here the controls are loaded from the group's stored flags, where a zero flag
         ' leaves the checkbox unchecked.
         If gr(index).CustomFont = 0 Then
-            get_CheckBoxTwo().Checked = False
+            CheckBoxTwo.Checked = False
         Else
-            get_CheckBoxTwo().Checked = True
+            CheckBoxTwo.Checked = True
         End If
 
         If gr(index).CustomLabel = 0 Then
-            get_CheckBoxOne().Checked = False
+            CheckBoxOne.Checked = False
         Else
-            get_CheckBoxOne().Checked = True
+            CheckBoxOne.Checked = True
         End If
 
         If gr(index).CustomLayout = 0 Then
-            get_CheckBoxThree().Checked = False
+            CheckBoxThree.Checked = False
         Else
-            get_CheckBoxThree().Checked = True
+            CheckBoxThree.Checked = True
         End If
 
         If gr(index).CustomTitle = 0 Then
@@ -324,10 +324,10 @@ Partial Public NotInheritable Class PieChartFrm
         Else
             GetCheckBoxNC6().Checked = True
         End If
-        get_TextBoxSix().Text = gr(index).TxT.Text
-        GetTextBoxNC26().Text = gr(index).Title.Text
-        GetSpinBoxThird().Value = gr(index).SymbolSize
-        GetSpinBoxNC4().Value = gr(index).VerticalSpace
+        TextBoxSix.Text = gr(index).TxT.Text
+        TextBoxNC26.Text = gr(index).Title.Text
+        SpinBoxThird.Value = gr(index).SymbolSize
+        SpinBoxNC4.Value = gr(index).VerticalSpace
     End Sub
 End Class
 End Namespace

@@ -4,7 +4,7 @@ Namespace ZENDEZO
     Partial Public NotInheritable Class PieChartFrm
         Inherits Form
 
-        Private Sub InitializeComponent()
+        Private Sub PopulateControls()
             If Not _isLoaded Then
                 AddHandler CheckedListBox18.SelectedIndexChanged, AddressOf SymbolSelectedIndexChanged
                 AddHandler CheckedListBox20.SelectedIndexChanged, AddressOf CommentSelectedIndexChanged

@@ -166,15 +166,15 @@ Partial Public NotInheritable Class PieChartFrm
                         Me.Panel01.Enabled = False
                         GetComboBox22().Enabled = True
                         GetComboBox10().Enabled = True
-                        GetLabel1().Enabled = True
-                        GetLabelNC108().Enabled = True
+                        Label1.Enabled = True
+                        labelNC108.Enabled = True
 
                     Case 2  'Log - Show Log Button
                         Me.Panel01.Enabled = True
                         GetComboBox22().Enabled = False
                         GetComboBox10().Enabled = False
-                        GetLabel1().Enabled = False
-                        GetLabelNC108().Enabled = False
+                        Label1.Enabled = False
+                        labelNC108.Enabled = False
                 End Select
 
             Case 1  'Horz - Bottom and Top
@@ -186,13 +186,13 @@ Partial Public NotInheritable Class PieChartFrm
                         Me.Panel04.Enabled = False
                         GetComboBox09().Enabled = True
                         GetComboBox032().Enabled = True
-                        GetLabelNC86().Enabled = True
+                        labelNC86.Enabled = True
                         Me.Label11.Enabled = True
                     Case 2  'Log - Show Log Button
                         Me.Panel04.Enabled = True
                         GetComboBox09().Enabled = False
                         GetComboBox032().Enabled = False
-                        GetLabelNC86().Enabled = False
+                        labelNC86.Enabled = False
                         Me.Label11.Enabled = False
                 End Select
         End Select

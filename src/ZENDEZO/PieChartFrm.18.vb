@@ -26,7 +26,7 @@ Partial Public NotInheritable Class PieChartFrm
                                     ' above it. For example, with Top = 200 and a height of 20,
                                     ' the bottom must be between 180 and 200. The first match in
                                     ' PanelNc1.Controls order wins.
-                                    If ctrl.Bottom <= _buttonOrangeAux.Top And ctrl.Bottom >= _buttonOrangeAux.Top - GetHeadingLine5().Height Then
+                                    If ctrl.Bottom <= _buttonOrangeAux.Top And ctrl.Bottom >= _buttonOrangeAux.Top - HeadingLine5.Height Then
                                         ' A synthetic left press selects the neighbour as a mouse
                                         ' click would, and the key is not passed on.
                                         ButtonOrange_MouseDown(ctrl, New System.Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
@@ -44,7 +44,7 @@ Partial Public NotInheritable Class PieChartFrm
                                     ' This mirrors the Up case. The candidate's top must lie
                                     ' between this button's bottom and one heading-line height
                                     ' below it.
-                                    If ctrl.Top >= _buttonOrangeAux.Bottom And ctrl.Top <= _buttonOrangeAux.Bottom + GetHeadingLine5().Height Then
+                                    If ctrl.Top >= _buttonOrangeAux.Bottom And ctrl.Top <= _buttonOrangeAux.Bottom + HeadingLine5.Height Then
                                         ButtonOrange_MouseDown(ctrl, New System.Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
                                         ctrl.Focus()
                                         Exit For

@@ -4,20 +4,11 @@ Partial Public NotInheritable Class PieChartFrm
 
     Friend WithEvents _spinIntTransparency As RenlevoControls.SpinBoxNC
     Friend WithEvents _spinBGTransparency As RenlevoControls.SpinBoxNC
-    Friend WithEvents _label20 As RenlevoControls.LabelNC
-    Friend WithEvents _headingUnderline44 As RenlevoControls.HeadingUnderline
-    Friend WithEvents _label162 As RenlevoControls.LabelNC
-    Friend WithEvents _label163 As RenlevoControls.LabelNC
-    Friend WithEvents _headingUnderline43 As RenlevoControls.HeadingUnderline
     Friend WithEvents _checkLegendFrame As RenlevoControls.CheckBoxNC
-    Friend WithEvents _panelNC107 As RenlevoControls.PanelNC
     Friend WithEvents _btnLegendFrame As RenlevoControls.SplitButton
     Friend WithEvents _spinLegendTransparency As RenlevoControls.SpinBoxNC
-    Friend WithEvents _label157 As RenlevoControls.LabelNC
     Friend WithEvents _btnLegendFill As RenlevoControls.SplitButton
     Friend WithEvents _checkLegendFill As RenlevoControls.CheckBoxNC
-    Friend WithEvents _panelNC109 As RenlevoControls.PanelNC
-    Friend WithEvents _contextMenuStrip1 As ContextMenuStrip
     Friend WithEvents _tmsItem1 As ToolStripMenuItem
     Friend WithEvents _tmsItem2 As ToolStripMenuItem
     Friend WithEvents _tmsItem3 As ToolStripMenuItem
@@ -33,7 +24,6 @@ Partial Public NotInheritable Class PieChartFrm
     Friend WithEvents _spinLegendShiftV As RenlevoControls.SpinBoxNC
     Friend WithEvents _spinDataWidth As RenlevoControls.SpinBoxNC
     Friend WithEvents _spinDataHeight As RenlevoControls.SpinBoxNC
-    Friend WithEvents _contextMenuStrip2 As ContextMenuStrip
     Friend WithEvents _tsmItem1 As ToolStripMenuItem
     Friend WithEvents _tsmItem2 As ToolStripMenuItem
     Friend WithEvents _tsmItem3 As ToolStripMenuItem

@@ -69,7 +69,7 @@ Partial Public NotInheritable Class PieChartFrm
 
         ' The heading follows the orange button, so it is hidden only in delay-load mode. If no
         ' case matched, the button keeps its previous visibility.
-        GetHeadingLine6.Visible = GetButtonOrange01.Visible
+        HeadingLine6.Visible = GetButtonOrange01.Visible
 
 
         Select Case GlobalSettings.CurrentSheetOptions
@@ -88,7 +88,7 @@ Partial Public NotInheritable Class PieChartFrm
         ReDim _splitButtonArray(_pieChart.NumSyms)
 
         ImageFactory.SkinForm(Me, True)
-        InitializeComponent()
+        PopulateControls()
         Me.BackColor = GlobalSettings.DefaultBorder.Back
         ImageFactory.RestoreFormSize(Me, 957, 790, 618, 790, SplitContainerFirst.SplitterDistance, CStr(ImageFactory.ScaleDpi(404)))
 
@@ -107,9 +107,9 @@ Partial Public NotInheritable Class PieChartFrm
             SplitContainerFirst.Panel1MinSize = GlobalSettings.DefaultUpdateCheckDays
             SplitContainerFirst.Panel2MinSize = 0
             If GlobalSettings.CurrentUserInfo.ErrBars Then
-                GetRectangleShape1.Location = New System.Drawing.Point(ImageFactory.ScaleDpi(GetRectangleShape1.Left), ImageFactory.Get(GetRectangleShape1.Top) + 1)
-                GetRectangleShape1.Size = New System.Drawing.Size(ImageFactory.ScaleDpi(GetRectangleShape1.Width), ImageFactory.Get(GetRectangleShape1.Height))
-                ImageFactory.OffsetTop(Me, GetComboBox06.Height + 2)
+                RectangleShape1.Location = New System.Drawing.Point(ImageFactory.ScaleDpi(RectangleShape1.Left), ImageFactory.Get(RectangleShape1.Top) + 1)
+                RectangleShape1.Size = New System.Drawing.Size(ImageFactory.ScaleDpi(RectangleShape1.Width), ImageFactory.Get(RectangleShape1.Height))
+                ImageFactory.OffsetTop(Me, ComboBox06.Height + 2)
             End If
         End If
         _isLoaded = True

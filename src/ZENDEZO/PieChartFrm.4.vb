@@ -25,90 +25,90 @@ Partial Public NotInheritable Class PieChartFrm
                     PlotRenderer3.ToggleControlAndFlag(ShowLabelsCheck, ResetButton, _pieChart.PD.ShowSliceFill)
                 Case ShowPercentCheck.Name
                     PlotRenderer3.ToggleControlAndFlag(ShowPercentCheck, SaveButton, _pieChart.PD.ShowSliceBorder)
-                Case get_CheckBoxSecond.Name
-                    PlotRenderer3.ToggleControlAndFlag(get_CheckBoxSecond, get_PanelThird, _pieChart.PD.ShowBackgroundFrame)
-                Case get_CheckBoxThird.Name
-                    PlotRenderer3.ToggleControlAndFlag(get_CheckBoxThird, get_PanelSixth, _pieChart.PD.ShowBackgroundFill)
-                Case get_CheckBoxFourth.Name
-                    PlotRenderer3.ToggleControlAndFlag(get_CheckBoxFourth, get_PanelFifth, _pieChart.PD.ShowInteriorFill)
-                Case GetCheckBox18.Name
+                Case CheckBoxSecond.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBoxSecond, PanelThird, _pieChart.PD.ShowBackgroundFrame)
+                Case CheckBoxThird.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBoxThird, PanelSixth, _pieChart.PD.ShowBackgroundFill)
+                Case CheckBoxFourth.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBoxFourth, PanelFifth, _pieChart.PD.ShowInteriorFill)
+                Case CheckBox18.Name
                     ' Axes are indexed 0 to 3, and each index has its own label, line, reference,
                     ' tick and grid checkboxes.
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox18, GetPanel012, _pieChart.Axis(0).Label.Active)
-                Case GetCheckBox17.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox17, GetPanel06, _pieChart.Axis(1).Label.Active)
-                Case GetCheckBox14.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox14, GetPanel03, _pieChart.Axis(2).Label.Active)
-                Case GetCheckBox162.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox162, GetPanel05, _pieChart.Axis(3).Label.Active)
-                Case GetCheckBox20.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox20, GetPanel02, _pieChart.Axis(0).Line.Active)
-                Case GetCheckBox19.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox19, GetPanel07, _pieChart.Axis(1).Line.Active)
-                Case GetCheckBox072.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox072, GetPanelNc11, _pieChart.Axis(2).Line.Active)
-                Case GetCheckBox06.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox06, GetPanelNc10, _pieChart.Axis(3).Line.Active)
-                Case GetCheckBox05.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox18, Panel012, _pieChart.Axis(0).Label.Active)
+                Case CheckBox17.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox17, Panel06, _pieChart.Axis(1).Label.Active)
+                Case CheckBox14.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox14, Panel03, _pieChart.Axis(2).Label.Active)
+                Case CheckBox162.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox162, Panel05, _pieChart.Axis(3).Label.Active)
+                Case CheckBox20.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox20, Panel02, _pieChart.Axis(0).Line.Active)
+                Case CheckBox19.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox19, Panel07, _pieChart.Axis(1).Line.Active)
+                Case CheckBox072.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox072, PanelNC11, _pieChart.Axis(2).Line.Active)
+                Case CheckBox06.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox06, panelNC10, _pieChart.Axis(3).Line.Active)
+                Case CheckBox05.Name
                     ' The reference-line label is copied from the reference-line flag after the
                     ' toggle, so it takes the new value: turning a reference line off also hides
                     ' its label. Moving this before the toggle would copy the old state.
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox05, GetPanel01, _pieChart.Axis(0).Ref.Active) : _pieChart.Axis(0).Ref.Label.Active = _pieChart.Axis(0).Ref.Active : UpdateAxisControls()
-                Case GetCheckBox04.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox04, GetPanel08, _pieChart.Axis(1).Ref.Active) : _pieChart.Axis(1).Ref.Label.Active = _pieChart.Axis(1).Ref.Active : UpdateAxisControls()
-                Case GetCheckBox09.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox09, GetPanel1, _pieChart.Axis(2).Ref.Active) : _pieChart.Axis(2).Ref.Label.Active = _pieChart.Axis(2).Ref.Active : UpdateAxisControls()
-                Case GetCheckBox08.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox08, GetPanel022, _pieChart.Axis(3).Ref.Active) : _pieChart.Axis(3).Ref.Label.Active = _pieChart.Axis(3).Ref.Active : UpdateAxisControls()
-                Case GetCheckBox22.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox05, Panel01, _pieChart.Axis(0).Ref.Active) : _pieChart.Axis(0).Ref.Label.Active = _pieChart.Axis(0).Ref.Active : UpdateAxisControls()
+                Case CheckBox04.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox04, Panel08, _pieChart.Axis(1).Ref.Active) : _pieChart.Axis(1).Ref.Label.Active = _pieChart.Axis(1).Ref.Active : UpdateAxisControls()
+                Case CheckBox09.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox09, Panel1, _pieChart.Axis(2).Ref.Active) : _pieChart.Axis(2).Ref.Label.Active = _pieChart.Axis(2).Ref.Active : UpdateAxisControls()
+                Case CheckBox08.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox08, Panel022, _pieChart.Axis(3).Ref.Active) : _pieChart.Axis(3).Ref.Label.Active = _pieChart.Axis(3).Ref.Active : UpdateAxisControls()
+                Case CheckBox22.Name
                     ' Tick and grid flags share UpdateAxisControls, which runs after the flag is
                     ' set so it sees the new value.
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox22, GetPanelNc07, _pieChart.Axis(0).TickMajor.Active) : UpdateAxisControls()
-                Case GetCheckBox21.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox21, GetPanelNc05, _pieChart.Axis(1).TickMajor.Active) : UpdateAxisControls()
-                Case GetCheckBox112.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox112, GetPanelNc15, _pieChart.Axis(2).TickMajor.Active) : UpdateAxisControls()
-                Case GetCheckBox10.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox10, GetPanelNc13, _pieChart.Axis(3).TickMajor.Active) : UpdateAxisControls()
-                Case GetCheckBox032.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox032, GetPanelNc06, _pieChart.Axis(0).TickMinor.Active) : UpdateAxisControls()
-                Case GetCheckBox022.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox022, GetPanelNc04, _pieChart.Axis(1).TickMinor.Active) : UpdateAxisControls()
-                Case GetCheckBox13.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox13, GetPanelNc14, _pieChart.Axis(2).TickMinor.Active) : UpdateAxisControls()
-                Case GetCheckBox122.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox122, GetPanelNc12, _pieChart.Axis(3).TickMinor.Active) : UpdateAxisControls()
-                Case GetCheckBox082.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox082, GetPanelNc17, _pieChart.Axis(3).GridMajor.Active) : UpdateAxisControls()
-                Case GetCheckBox092.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox092, GetPanelNc16, _pieChart.Axis(3).GridMinor.Active) : UpdateAxisControls()
-                Case GetCheckBox123.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox123, GetPanelNc09, _pieChart.Axis(0).GridMajor.Active) : UpdateAxisControls()
-                Case GetCheckBox142.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox142, GetPanelNc08, _pieChart.Axis(0).GridMinor.Active) : UpdateAxisControls()
-                Case GetCheckBox132.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox22, PanelNc07, _pieChart.Axis(0).TickMajor.Active) : UpdateAxisControls()
+                Case CheckBox21.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox21, PanelNc05, _pieChart.Axis(1).TickMajor.Active) : UpdateAxisControls()
+                Case CheckBox112.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox112, panelNC15, _pieChart.Axis(2).TickMajor.Active) : UpdateAxisControls()
+                Case CheckBox10.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox10, PanelNC13, _pieChart.Axis(3).TickMajor.Active) : UpdateAxisControls()
+                Case CheckBox032.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox032, PanelNc06, _pieChart.Axis(0).TickMinor.Active) : UpdateAxisControls()
+                Case CheckBox022.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox022, PanelNc04, _pieChart.Axis(1).TickMinor.Active) : UpdateAxisControls()
+                Case CheckBox13.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox13, PanelNC14, _pieChart.Axis(2).TickMinor.Active) : UpdateAxisControls()
+                Case CheckBox122.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox122, PanelNc12, _pieChart.Axis(3).TickMinor.Active) : UpdateAxisControls()
+                Case CheckBox082.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox082, PanelNC17, _pieChart.Axis(3).GridMajor.Active) : UpdateAxisControls()
+                Case CheckBox092.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox092, PanelNC16, _pieChart.Axis(3).GridMinor.Active) : UpdateAxisControls()
+                Case CheckBox123.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox123, PanelNc09, _pieChart.Axis(0).GridMajor.Active) : UpdateAxisControls()
+                Case CheckBox142.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox142, PanelNc08, _pieChart.Axis(0).GridMinor.Active) : UpdateAxisControls()
+                Case CheckBox132.Name
                     ' BuildExtraLines is rebuilt from all four grid lines after any one of them
                     ' changes, passed in the fixed order GridLine1(0), GridLine2(0), GridLine1(1),
                     ' GridLine2(1).
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox132, GetPanelNc21, _pieChart.GridLine1(1).Active) : PlotFormFactory.BuildExtraLines(_pieChart.NumExtraLines, _pieChart.ExtraLines, _pieChart.ExtraLineAddEnds, _pieChart.GridLine1(0), _pieChart.GridLine2(0), _pieChart.GridLine1(1), _pieChart.GridLine2(1))
-                Case GetCheckBox11.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox11, GetPanelNc20, _pieChart.GridLine2(1).Active) : PlotFormFactory.BuildExtraLines(_pieChart.NumExtraLines, _pieChart.ExtraLines, _pieChart.ExtraLineAddEnds, _pieChart.GridLine1(0), _pieChart.GridLine2(0), _pieChart.GridLine1(1), _pieChart.GridLine2(1))
-                Case GetCheckBox103.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox103, GetPanelNc19, _pieChart.GridLine1(0).Active) : PlotFormFactory.BuildExtraLines(_pieChart.NumExtraLines, _pieChart.ExtraLines, _pieChart.ExtraLineAddEnds, _pieChart.GridLine1(0), _pieChart.GridLine2(0), _pieChart.GridLine1(1), _pieChart.GridLine2(1))
-                Case GetCheckBox15.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox15, GetPanelNc22, _pieChart.GridLine2(0).Active) : PlotFormFactory.BuildExtraLines(_pieChart.NumExtraLines, _pieChart.ExtraLines, _pieChart.ExtraLineAddEnds, _pieChart.GridLine1(0), _pieChart.GridLine2(0), _pieChart.GridLine1(1), _pieChart.GridLine2(1))
-                Case GetCheckBox03.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox132, PanelNC21, _pieChart.GridLine1(1).Active) : PlotFormFactory.BuildExtraLines(_pieChart.NumExtraLines, _pieChart.ExtraLines, _pieChart.ExtraLineAddEnds, _pieChart.GridLine1(0), _pieChart.GridLine2(0), _pieChart.GridLine1(1), _pieChart.GridLine2(1))
+                Case CheckBox11.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox11, PanelNC20, _pieChart.GridLine2(1).Active) : PlotFormFactory.BuildExtraLines(_pieChart.NumExtraLines, _pieChart.ExtraLines, _pieChart.ExtraLineAddEnds, _pieChart.GridLine1(0), _pieChart.GridLine2(0), _pieChart.GridLine1(1), _pieChart.GridLine2(1))
+                Case CheckBox103.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox103, PanelNC19, _pieChart.GridLine1(0).Active) : PlotFormFactory.BuildExtraLines(_pieChart.NumExtraLines, _pieChart.ExtraLines, _pieChart.ExtraLineAddEnds, _pieChart.GridLine1(0), _pieChart.GridLine2(0), _pieChart.GridLine1(1), _pieChart.GridLine2(1))
+                Case CheckBox15.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox15, PanelNC22, _pieChart.GridLine2(0).Active) : PlotFormFactory.BuildExtraLines(_pieChart.NumExtraLines, _pieChart.ExtraLines, _pieChart.ExtraLineAddEnds, _pieChart.GridLine1(0), _pieChart.GridLine2(0), _pieChart.GridLine1(1), _pieChart.GridLine2(1))
+                Case CheckBox03.Name
                     ' Sets the legend flag from the checkbox but, unlike the toggles around it,
                     ' enables no panel.
-                    PlotRenderer3.SetFlagFromCheckBox(GetCheckBox03, _pieChart.Legend.Active)
-                Case GetCheckBox6.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox6, GetPanel92, _pieChart.Legend.Label.Active)
-                Case GetCheckBox5.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox5, GetPanel10, _pieChart.Legend.Label2.Active)
-                Case GetShowValuesCheck.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetShowValuesCheck, GetChartPanel, _pieChart.Legend.ShowFrame)
-                Case GetShowLegendCheck.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetShowLegendCheck, GetLegendPanel, _pieChart.Legend.ShowFill)
+                    PlotRenderer3.SetFlagFromCheckBox(CheckBox03, _pieChart.Legend.Active)
+                Case CheckBox6.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox6, Panel92, _pieChart.Legend.Label.Active)
+                Case CheckBox5.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox5, Panel10, _pieChart.Legend.Label2.Active)
+                Case ShowValuesCheck.Name
+                    PlotRenderer3.ToggleControlAndFlag(ShowValuesCheck, ChartPanel, _pieChart.Legend.ShowFrame)
+                Case ShowLegendCheck.Name
+                    PlotRenderer3.ToggleControlAndFlag(ShowLegendCheck, LegendPanel, _pieChart.Legend.ShowFill)
                 Case GetCheckBox4.Name
                     ' GroupOrder maps the 1-based list position to a legend group; picking the
                     ' second item gives SelectedIndex 1, so GroupOrder(2) is read. With no
@@ -117,30 +117,30 @@ Partial Public NotInheritable Class PieChartFrm
                     PlotRenderer3.SetFlagFromCheckBox(GetCheckBox4, _pieChart.Legend.GLab(G).NewColumn)
                 Case GetCheckBoxNC6.Name
                     Dim G As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12.SelectedIndex + 1)
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBoxNC6, GetPanelNC2, _pieChart.Legend.GLab(G).ShowVertSpace)
+                    PlotRenderer3.ToggleControlAndFlag(GetCheckBoxNC6, PanelNc2, _pieChart.Legend.GLab(G).ShowVertSpace)
                 Case GetCheckBoxNC28.Name
                     Dim G As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12.SelectedIndex + 1)
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBoxNC28, GetPanelNC24, _pieChart.Legend.GLab(G).CustomTitle)
-                Case GetCheckBox32.Name
+                    PlotRenderer3.ToggleControlAndFlag(GetCheckBoxNC28, PanelNC24, _pieChart.Legend.GLab(G).CustomTitle)
+                Case CheckBox32.Name
                     ' One checkbox drives two panels and the ShowGroups flag together.
-                    PlotRenderer3.SetDualControlsEnabled(GetCheckBox32, GetPanel8, GetLegendGroupsPanel, _pieChart.Legend.ShowGroups)
-                Case GetCheckBoxSlot53.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBoxSlot53, GetPanelSlot50, _pieChart.LegendLabelsOut.ShowGroups)
+                    PlotRenderer3.SetDualControlsEnabled(CheckBox32, Panel8, LegendGroupsPanel, _pieChart.Legend.ShowGroups)
+                Case CheckBoxSlot53.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBoxSlot53, PanelSlot50, _pieChart.LegendLabelsOut.ShowGroups)
                     ' Showing or hiding a label group changes which items exist, so enabling is
                     ' refreshed and the item list is refilled from index 0.
                     UpdateEnabledWhenAnyChecked()
                     FillLegendLabelItems(0)
-                Case GetCheckBox60.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox60, GetPanel38, _pieChart.LegendLabelsValues.ShowGroups)
+                Case CheckBox60.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox60, Panel38, _pieChart.LegendLabelsValues.ShowGroups)
                     UpdateEnabledWhenAnyChecked()
                     FillLegendLabelItems(0)
-                Case GetCheckBox62.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox62, GetPanel64, _pieChart.LegendLabelsPercents.ShowGroups)
+                Case CheckBox62.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox62, Panel64, _pieChart.LegendLabelsPercents.ShowGroups)
                     UpdateEnabledWhenAnyChecked()
                     FillLegendLabelItems(0)
-                Case get_CheckBoxTwo.Name
+                Case CheckBoxTwo.Name
                     Dim G As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12.SelectedIndex + 1)
-                    PlotRenderer3.ToggleControlAndFlag(get_CheckBoxTwo, get_PanelSeven, _pieChart.Legend.GLab(G).CustomFont)
+                    PlotRenderer3.ToggleControlAndFlag(CheckBoxTwo, PanelSeven, _pieChart.Legend.GLab(G).CustomFont)
                 Case GetCheckBox16.Name
                     Dim iterator As Integer = GetCheckedList18.SelectedIndex + 1
                     Dim labelType As Enums._CustomLabelType
@@ -153,15 +153,15 @@ Partial Public NotInheritable Class PieChartFrm
                     ' the chart is still re-rendered below.
                     Select Case labelType
                         Case Enums._CustomLabelType.Label
-                            PlotRenderer3.ToggleControlAndFlag(GetCheckBox16, GetPanel4, _pieChart.LegendLabelsOut.GLab(index).CustomFont)
+                            PlotRenderer3.ToggleControlAndFlag(GetCheckBox16, Panel4, _pieChart.LegendLabelsOut.GLab(index).CustomFont)
                         Case Enums._CustomLabelType.Value
-                            PlotRenderer3.ToggleControlAndFlag(GetCheckBox16, GetPanel4, _pieChart.LegendLabelsValues.GLab(index).CustomFont)
+                            PlotRenderer3.ToggleControlAndFlag(GetCheckBox16, Panel4, _pieChart.LegendLabelsValues.GLab(index).CustomFont)
                         Case Enums._CustomLabelType.Percent
-                            PlotRenderer3.ToggleControlAndFlag(GetCheckBox16, GetPanel4, _pieChart.LegendLabelsPercents.GLab(index).CustomFont)
+                            PlotRenderer3.ToggleControlAndFlag(GetCheckBox16, Panel4, _pieChart.LegendLabelsPercents.GLab(index).CustomFont)
                     End Select
-                Case get_CheckBoxOne.Name
+                Case CheckBoxOne.Name
                     Dim G As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12.SelectedIndex + 1)
-                    PlotRenderer3.ToggleControlAndFlag(get_CheckBoxOne, GetPanel22, _pieChart.Legend.GLab(G).CustomLabel)
+                    PlotRenderer3.ToggleControlAndFlag(CheckBoxOne, Panel22, _pieChart.Legend.GLab(G).CustomLabel)
                 Case GetCheckBox12.Name
                     Dim iterator As Integer = GetCheckedList18.SelectedIndex + 1
                     Dim labelType As Enums._CustomLabelType
@@ -169,15 +169,15 @@ Partial Public NotInheritable Class PieChartFrm
                     ResolveLegendLabel(iterator, labelType, index)
                     Select Case labelType
                         Case Enums._CustomLabelType.Label
-                            PlotRenderer3.ToggleControlAndFlag(GetCheckBox12, GetPanel83, _pieChart.LegendLabelsOut.GLab(index).CustomLabel)
+                            PlotRenderer3.ToggleControlAndFlag(GetCheckBox12, Panel83, _pieChart.LegendLabelsOut.GLab(index).CustomLabel)
                         Case Enums._CustomLabelType.Value
-                            PlotRenderer3.ToggleControlAndFlag(GetCheckBox12, GetPanel83, _pieChart.LegendLabelsValues.GLab(index).CustomLabel)
+                            PlotRenderer3.ToggleControlAndFlag(GetCheckBox12, Panel83, _pieChart.LegendLabelsValues.GLab(index).CustomLabel)
                         Case Enums._CustomLabelType.Percent
-                            PlotRenderer3.ToggleControlAndFlag(GetCheckBox12, GetPanel83, _pieChart.LegendLabelsPercents.GLab(index).CustomLabel)
+                            PlotRenderer3.ToggleControlAndFlag(GetCheckBox12, Panel83, _pieChart.LegendLabelsPercents.GLab(index).CustomLabel)
                     End Select
-                Case get_CheckBoxThree.Name
+                Case CheckBoxThree.Name
                     Dim G As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12.SelectedIndex + 1)
-                    PlotRenderer3.ToggleControlAndFlag(get_CheckBoxThree, get_PanelSix, _pieChart.Legend.GLab(G).CustomLayout)
+                    PlotRenderer3.ToggleControlAndFlag(CheckBoxThree, PanelSix, _pieChart.Legend.GLab(G).CustomLayout)
                 Case GetCheckBox143.Name
                     Dim iterator As Integer = GetCheckedList18.SelectedIndex + 1
                     Dim labelType As Enums._CustomLabelType
@@ -185,54 +185,54 @@ Partial Public NotInheritable Class PieChartFrm
                     ResolveLegendLabel(iterator, labelType, index)
                     Select Case labelType
                         Case Enums._CustomLabelType.Label
-                            PlotRenderer3.ToggleControlAndFlag(GetCheckBox143, GetPanel2, _pieChart.LegendLabelsOut.GLab(index).CustomLayout)
+                            PlotRenderer3.ToggleControlAndFlag(GetCheckBox143, Panel2, _pieChart.LegendLabelsOut.GLab(index).CustomLayout)
                         Case Enums._CustomLabelType.Value
-                            PlotRenderer3.ToggleControlAndFlag(GetCheckBox143, GetPanel2, _pieChart.LegendLabelsValues.GLab(index).CustomLayout)
+                            PlotRenderer3.ToggleControlAndFlag(GetCheckBox143, Panel2, _pieChart.LegendLabelsValues.GLab(index).CustomLayout)
                         Case Enums._CustomLabelType.Percent
-                            PlotRenderer3.ToggleControlAndFlag(GetCheckBox143, GetPanel2, _pieChart.LegendLabelsPercents.GLab(index).CustomLayout)
+                            PlotRenderer3.ToggleControlAndFlag(GetCheckBox143, Panel2, _pieChart.LegendLabelsPercents.GLab(index).CustomLayout)
                     End Select
                 Case GetCheckBox2.Name
                     Dim G As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12.SelectedIndex + 1)
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox2, GetPanel72, _pieChart.Legend.GLab(G).CustomSize)
-                Case GetCheckShowConnectingLines.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckShowConnectingLines, GetPanel108, _pieChart.ConnectingLines.ShowGroups)
+                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox2, Panel72, _pieChart.Legend.GLab(G).CustomSize)
+                Case CheckShowConnectingLines.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckShowConnectingLines, Panel108, _pieChart.ConnectingLines.ShowGroups)
                     ' Refreshes enabling and refills the connecting-line list from index 0 after
                     ' the groups are shown or hidden.
                     UpdateEnabledWhenChecked()
                     FillConnectingLineItems(0)
-                Case GetCheckBox92.Name
+                Case CheckBox92.Name
                     ' Connecting lines are indexed directly by the 1-based list position, without
                     ' going through GroupOrder as the legend groups do.
                     Dim G As Integer = GetCheckedList96.SelectedIndex + 1
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox92, GetPanel90, _pieChart.ConnectingLines.GLine(G).CustomFormat)
-                Case GetCheckBox94.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox92, Panel90, _pieChart.ConnectingLines.GLine(G).CustomFormat)
+                Case CheckBox94.Name
                     Dim G As Integer = GetCheckedList96.SelectedIndex + 1
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox94, GetPanel80, _pieChart.ConnectingLines.GLine(G).CustomStart)
-                Case GetCheckGLineCustomEnd.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox94, Panel80, _pieChart.ConnectingLines.GLine(G).CustomStart)
+                Case CheckGLineCustomEnd.Name
                     Dim G As Integer = GetCheckedList96.SelectedIndex + 1
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckGLineCustomEnd, GetPanelNC130, _pieChart.ConnectingLines.GLine(G).CustomEnd)
-                Case GetCheckBox042.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckGLineCustomEnd, PanelNC130, _pieChart.ConnectingLines.GLine(G).CustomEnd)
+                Case CheckBox042.Name
                     ' Title1 and Title2 are indexed 0 to 3, with one checkbox for each title slot.
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox042, GetPanelNc01, _pieChart.Labs.Title1(2).Active)
-                Case GetCheckBox052.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox052, GetPanel9, _pieChart.Labs.Title2(2).Active)
-                Case GetCheckBox07.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox07, GetPanel82, _pieChart.Labs.Title1(3).Active)
-                Case GetCheckBox062.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox062, GetPanel7, _pieChart.Labs.Title2(3).Active)
-                Case GetCheckBox3.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox3, GetPanel6, _pieChart.Labs.Title1(0).Active)
-                Case GetCheckBox42.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox42, GetPanel5, _pieChart.Labs.Title2(0).Active)
-                Case GetCheckBox1.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox1, GetPanelNc03, _pieChart.Labs.Title1(1).Active)
-                Case GetCheckBox23.Name
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox23, GetPanelNc02, _pieChart.Labs.Title2(1).Active)
-                Case get_CheckBoxFirst.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox042, PanelNc01, _pieChart.Labs.Title1(2).Active)
+                Case CheckBox052.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox052, Panel9, _pieChart.Labs.Title2(2).Active)
+                Case CheckBox07.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox07, Panel82, _pieChart.Labs.Title1(3).Active)
+                Case CheckBox062.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox062, Panel7, _pieChart.Labs.Title2(3).Active)
+                Case CheckBox3.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox3, Panel6, _pieChart.Labs.Title1(0).Active)
+                Case CheckBox42.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox42, Panel5, _pieChart.Labs.Title2(0).Active)
+                Case CheckBox1.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox1, PanelNc03, _pieChart.Labs.Title1(1).Active)
+                Case CheckBox23.Name
+                    PlotRenderer3.ToggleControlAndFlag(CheckBox23, PanelNc02, _pieChart.Labs.Title2(1).Active)
+                Case CheckBoxFirst.Name
                     ' Marks the Y range as changed before the integers-only flag is set from the
                     ' checkbox.
                     _exYRangeChanged = 1
-                    PlotRenderer3.SetFlagFromCheckBox(get_CheckBoxFirst, _pieChart.Ex.YIntsOnly)
+                    PlotRenderer3.SetFlagFromCheckBox(CheckBoxFirst, _pieChart.Ex.YIntsOnly)
             End Select
             ' Runs after every check change once loaded, including for a sender whose Name matches
             ' no Case.

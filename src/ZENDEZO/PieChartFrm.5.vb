@@ -47,153 +47,153 @@ Namespace ZENDEZO
                         Dim Title As String = StringTable.ReadString(313837)
                         Dim Msg As String = ""
                         PlotRenderer3.EditValueGroups(Title, Msg, _pieChart.SliceSize, _dialogMode, 2)
-                    Case GetButton042().Name
+                    Case Button042.Name
                         _currentCode = 101
                         AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47473), _pieChart.Labs.Title1(2), _dialogMode)
-                    Case GetButton06().Name
+                    Case Button06.Name
                         _currentCode = 102
                         AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47510), _pieChart.Labs.Title2(2), _dialogMode)
-                    Case GetButton052().Name
+                    Case Button052.Name
                         _currentCode = 103
                         AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47547), _pieChart.Labs.Title1(3), _dialogMode)
-                    Case GetButton03().Name
+                    Case Button03.Name
                         _currentCode = 104
                         AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47590), _pieChart.Labs.Title2(3), _dialogMode)
-                    Case GetButton143().Name
+                    Case Button143.Name
                         _currentCode = 105
                         AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47633), _pieChart.Labs.Title1(0), _dialogMode)
-                    Case GetButton123().Name
+                    Case Button123.Name
                         _currentCode = 106
                         AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47672), _pieChart.Labs.Title2(0), _dialogMode)
-                    Case GetButton103().Name
+                    Case Button103.Name
                         _currentCode = 107
                         AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47711), _pieChart.Labs.Title1(1), _dialogMode)
-                    Case GetButton8().Name
+                    Case Button8.Name
                         _currentCode = 108
                         AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47752), _pieChart.Labs.Title2(1), _dialogMode)
-                    Case GetButton02().Name
+                    Case Button02.Name
                         _currentCode = 109
                         AxisHelper.EditTextLine(0, 2, StringTable.ReadString(47793), _pieChart.Axis(0).Label, _dialogMode)
-                    Case GetButton122().Name
+                    Case Button122.Name
                         _currentCode = 110
                         AxisHelper.EditTextLine(1, 2, StringTable.ReadString(47838), _pieChart.Axis(1).Label, _dialogMode)
-                    Case GetButton012().Name
+                    Case Button012.Name
                         _currentCode = 111
                         AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47885), _pieChart.Axis(2).Label, _dialogMode)
-                    Case GetButton102().Name
+                    Case Button102.Name
                         _currentCode = 112
                         AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47928), _pieChart.Axis(3).Label, _dialogMode)
-                    Case GetButton07().Name
+                    Case Button07.Name
                         _currentCode = 113
                         AxisHelper.EditTextLine(0, 13, StringTable.ReadString(47977), _pieChart.Axis(0).Ref.Label, _dialogMode)
-                    Case GetButton14().Name
+                    Case Button14.Name
                         _currentCode = 114
                         AxisHelper.EditTextLine(1, 13, StringTable.ReadString(48032), _pieChart.Axis(1).Ref.Label, _dialogMode)
-                    Case GetButton22().Name
+                    Case Button22.Name
                         _currentCode = 115
                         AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48089), _pieChart.Axis(2).Ref.Label, _dialogMode)
-                    Case GetButton083().Name
+                    Case Button083.Name
                         _currentCode = 116
                         AxisHelper.EditTextLine(3, 3, StringTable.ReadString(48142), _pieChart.Axis(3).Ref.Label, _dialogMode)
-                    Case GetButton09().Name
+                    Case Button09.Name
                         _currentCode = 117
                         AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48201), _pieChart.Legend.Label, _dialogMode)
-                    Case GetButton1().Name
+                    Case Button1.Name
                         _currentCode = 118
                         AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48244), _pieChart.Legend.Label2, _dialogMode)
                     ' Get, edit, set pattern: the button is fetched through its getter, passed to
                     ' the editor, then written back through a setter. DirectCast throws if the
                     ' stored control is not a ButtonNC.
-                    Case GetButton032().Name
+                    Case Button032.Name
                         _currentCode = 1
-                        Btn = GetButton032()
+                        Btn = Button032
                         AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title1(2), StringTable.ReadString(48287), _dialogMode)
-                        SetButton032(DirectCast(Btn, ButtonNC))
-                    Case GetButton05().Name
+                        Button032 = DirectCast(Btn, ButtonNC)
+                    Case Button05.Name
                         _currentCode = 2
-                        Btn = GetButton05()
+                        Btn = Button05
                         AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title2(2), StringTable.ReadString(48354), _dialogMode)
-                        SetButton052(DirectCast(Btn, ButtonNC))
-                    Case GetButton062().Name
+                        Button052 = DirectCast(Btn, ButtonNC)
+                    Case Button062.Name
                         _currentCode = 3
-                        Btn = GetButton062()
+                        Btn = Button062
                         AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title1(3), StringTable.ReadString(48421), _dialogMode)
-                        SetButton062(DirectCast(Btn, ButtonNC))
-                    Case GetButton04().Name
+                        Button062 = DirectCast(Btn, ButtonNC)
+                    Case Button04.Name
                         _currentCode = 4
-                        Btn = GetButton04()
+                        Btn = Button04
                         AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title2(3), StringTable.ReadString(48494), _dialogMode)
-                        SetButton042(DirectCast(Btn, ButtonNC))
-                    Case GetButton152().Name
+                        Button042 = DirectCast(Btn, ButtonNC)
+                    Case Button152.Name
                         _currentCode = 5
-                        Btn = GetButton152()
+                        Btn = Button152
                         AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title1(0), StringTable.ReadString(48567), _dialogMode)
-                        SetButton152(DirectCast(Btn, ButtonNC))
-                    Case GetButton133().Name
+                        Button152 = DirectCast(Btn, ButtonNC)
+                    Case Button133.Name
                         _currentCode = 6
-                        Btn = GetButton133()
+                        Btn = Button133
                         AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title2(0), StringTable.ReadString(48636), _dialogMode)
-                        SetButton132(DirectCast(Btn, ButtonNC))
-                    Case GetButton11().Name
+                        Button132 = DirectCast(Btn, ButtonNC)
+                    Case Button11.Name
                         _currentCode = 7
-                        Btn = GetButton11()
+                        Btn = Button11
                         AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title1(1), StringTable.ReadString(48705), _dialogMode)
-                        SetButton113(DirectCast(Btn, ButtonNC))
-                    Case GetButton9().Name
+                        Button113 = DirectCast(Btn, ButtonNC)
+                    Case Button9.Name
                         _currentCode = 8
-                        Btn = GetButton9()
+                        Btn = Button9
                         AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title2(1), StringTable.ReadString(48776), _dialogMode)
-                        SetButton9(DirectCast(Btn, ButtonNC))
-                    Case GetButton022().Name
+                        Button9 = DirectCast(Btn, ButtonNC)
+                    Case Button022.Name
                         _currentCode = 9
-                        Btn = GetButton022()
+                        Btn = Button022
                         AxisHelper.EditTextButton(Btn, _pieChart.Legend.Label, StringTable.ReadString(48847), _dialogMode)
-                        SetButton022(DirectCast(Btn, ButtonNC))
-                    Case GetButton2().Name
+                        Button022 = DirectCast(Btn, ButtonNC)
+                    Case Button2.Name
                         _currentCode = 34
-                        Btn = GetButton2()
+                        Btn = Button2
                         AxisHelper.EditTextButton(Btn, _pieChart.Legend.Label2, StringTable.ReadString(48910), _dialogMode)
-                        SetButton2(DirectCast(Btn, ButtonNC))
-                    Case GetButton13().Name
+                        Button2 = DirectCast(Btn, ButtonNC)
+                    Case Button13.Name
                         _currentCode = 10
-                        Btn = GetButton13()
+                        Btn = Button13
                         AxisHelper.EditTextButton(Btn, _pieChart.Axis(0).Ref.Label, StringTable.ReadString(48973), _dialogMode)
-                        SetButton133(DirectCast(Btn, ButtonNC))
-                    Case GetButton15().Name
+                        Button133 = DirectCast(Btn, ButtonNC)
+                    Case Button15.Name
                         _currentCode = 11
-                        Btn = GetButton15()
+                        Btn = Button15
                         AxisHelper.EditTextButton(Btn, _pieChart.Axis(1).Ref.Label, StringTable.ReadString(49048), _dialogMode)
-                        SetButton1(DirectCast(Btn, ButtonNC))
-                    Case GetButton3().Name
+                        Button1 = DirectCast(Btn, ButtonNC)
+                    Case Button3.Name
                         _currentCode = 12
-                        Btn = GetButton3()
+                        Btn = Button3
                         AxisHelper.EditTextButton(Btn, _pieChart.Axis(2).Ref.Label, StringTable.ReadString(49125), _dialogMode)
-                        SetButton3(DirectCast(Btn, ButtonNC))
-                    Case GetButton142().Name
+                        Button3 = DirectCast(Btn, ButtonNC)
+                    Case Button142.Name
                         _currentCode = 13
-                        Btn = GetButton142()
+                        Btn = Button142
                         AxisHelper.EditTextButton(Btn, _pieChart.Axis(3).Ref.Label, StringTable.ReadString(49198), _dialogMode)
-                        SetButton143(DirectCast(Btn, ButtonNC))
-                    Case GetButton072().Name
+                        Button143 = DirectCast(Btn, ButtonNC)
+                    Case Button072.Name
                         _currentCode = 14
-                        Btn = GetButton072()
+                        Btn = Button072
                         AxisHelper.EditTextButton(Btn, _pieChart.Axis(0).Label, StringTable.ReadString(49277), _dialogMode)
-                        SetButton07(DirectCast(Btn, ButtonNC))
-                    Case GetButton132().Name
+                        Button07 = DirectCast(Btn, ButtonNC)
+                    Case Button132.Name
                         _currentCode = 15
-                        Btn = GetButton132()
+                        Btn = Button132
                         AxisHelper.EditTextButton(Btn, _pieChart.Axis(1).Label, StringTable.ReadString(49352), _dialogMode)
-                        SetButton13(DirectCast(Btn, ButtonNC))
-                    Case GetButton08().Name
+                        Button13 = DirectCast(Btn, ButtonNC)
+                    Case Button08.Name
                         _currentCode = 16
-                        Btn = GetButton08()
+                        Btn = Button08
                         AxisHelper.EditTextButton(Btn, _pieChart.Axis(2).Label, StringTable.ReadString(49429), _dialogMode)
-                        SetButton082(DirectCast(Btn, ButtonNC))
-                    Case GetButton112().Name
+                        Button082 = DirectCast(Btn, ButtonNC)
+                    Case Button112.Name
                         _currentCode = 17
-                        Btn = GetButton112()
+                        Btn = Button112
                         AxisHelper.EditTextButton(Btn, _pieChart.Axis(3).Label, StringTable.ReadString(49502), _dialogMode)
-                        SetButton11(DirectCast(Btn, ButtonNC))
+                        Button11 = DirectCast(Btn, ButtonNC)
                     ' ButtonFive is a field and is edited in place, so it has no setter
                     ' write-back.
                     Case ButtonFive.Name
@@ -201,21 +201,21 @@ Namespace ZENDEZO
                         AxisHelper.EditTextButton(ButtonFive, _pieChart.Legend.GLab(0).TxT, StringTable.ReadString(49581), _dialogMode)
                     ' Index 0 of each pie label list (outside labels, values, percents) holds the
                     ' entry edited by these three buttons.
-                    Case GetButtonSlot52().Name
+                    Case ButtonSlot52.Name
                         _currentCode = 818
-                        Btn = GetButtonSlot52()
+                        Btn = ButtonSlot52
                         AxisHelper.EditPieLabel(Btn, _pieChart.LegendLabelsOut.GLab(0).TxT, StringTable.ReadString(313888), _dialogMode)
-                        SetButtonSlot52(DirectCast(Btn, ButtonNC))
-                    Case GetButton48().Name
+                        ButtonSlot52 = DirectCast(Btn, ButtonNC)
+                    Case Button48.Name
                         _currentCode = 819
-                        Btn = GetButton48()
+                        Btn = Button48
                         AxisHelper.EditPieLabel(Btn, _pieChart.LegendLabelsValues.GLab(0).TxT, StringTable.ReadString(313955), _dialogMode)
-                        SetButton49(DirectCast(Btn, ButtonNC))
-                    Case GetButton72().Name
+                        Button49 = DirectCast(Btn, ButtonNC)
+                    Case Button72.Name
                         _currentCode = 820
-                        Btn = GetButton72()
+                        Btn = Button72
                         AxisHelper.EditPieLabel(Btn, _pieChart.LegendLabelsPercents.GLab(0).TxT, StringTable.ReadString(298149), _dialogMode)
-                        SetButton73(DirectCast(Btn, ButtonNC))
+                        Button73 = DirectCast(Btn, ButtonNC)
                     Case ButtonSeven.Name
                         _currentCode = 19
                         AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), _pieChart.Legend.GLab(0).TxT, _dialogMode)
@@ -226,12 +226,12 @@ Namespace ZENDEZO
                         ' to a group number; for example, the third row gives GroupOrder(3).
                         Dim GroupPos As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12().SelectedIndex + 1)
                         AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & GroupPos.ToString() & StringTable.ReadString(49740), _pieChart.Legend.GLab(GroupPos).TxT, _dialogMode)
-                    Case GetButtonMain().Name
+                    Case ButtonMain.Name
                         _currentCode = 21
                         Dim GroupPos As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12().SelectedIndex + 1)
-                        Btn = GetButtonMain()
+                        Btn = ButtonMain
                         AxisHelper.EditTextButton(Btn, _pieChart.Legend.GLab(GroupPos).TxT, StringTable.ReadString(49713) & GroupPos.ToString() & StringTable.ReadString(49767), _dialogMode)
-                        SetButtonMain(DirectCast(Btn, ButtonNC))
+                        ButtonMain = DirectCast(Btn, ButtonNC)
                     Case GetButton6().Name
                         _currentCode = 821
                         ' The label list mixes three label kinds. ResolveLegendLabel turns the
@@ -243,92 +243,92 @@ Namespace ZENDEZO
                             Case Enums._CustomLabelType.Label
                                 Btn = GetButton6()
                                 AxisHelper.EditPieLabel(Btn, _pieChart.LegendLabelsOut.GLab(TPos).TxT, StringTable.ReadString(314022) & TPos.ToString() & StringTable.ReadString(49767), _dialogMode)
-                                SetButton72(DirectCast(Btn, ButtonNC))
+                                Button72 = DirectCast(Btn, ButtonNC)
                             Case Enums._CustomLabelType.Value
                                 Btn = GetButton6()
                                 AxisHelper.EditPieLabel(Btn, _pieChart.LegendLabelsValues.GLab(TPos).TxT, StringTable.ReadString(314022) & TPos.ToString() & StringTable.ReadString(314035), _dialogMode)
-                                SetButton72(DirectCast(Btn, ButtonNC))
+                                Button72 = DirectCast(Btn, ButtonNC)
                             Case Enums._CustomLabelType.Percent
                                 Btn = GetButton6()
                                 AxisHelper.EditPieLabel(Btn, _pieChart.LegendLabelsPercents.GLab(TPos).TxT, StringTable.ReadString(314022) & TPos.ToString() & StringTable.ReadString(314092), _dialogMode)
-                                SetButton72(DirectCast(Btn, ButtonNC))
+                                Button72 = DirectCast(Btn, ButtonNC)
                             Case Else
                         End Select
-                    Case GetButtonNC32().Name
+                    Case ButtonNC32.Name
                         _currentCode = 35
                         Dim GroupPos As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12().SelectedIndex + 1)
-                        Btn = GetButtonNC32()
+                        Btn = ButtonNC32
                         AxisHelper.EditTextButton(Btn, _pieChart.Legend.GLab(GroupPos).Title, StringTable.ReadString(50322), _dialogMode)
-                        SetButtonNC33(DirectCast(Btn, ButtonNC))
-                    Case GetButtonNC30().Name
+                        ButtonNC33 = DirectCast(Btn, ButtonNC)
+                    Case ButtonNC30.Name
                         _currentCode = 36
                         Dim GroupPos As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12().SelectedIndex + 1)
                         AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & GroupPos.ToString() & StringTable.ReadString(50403), _pieChart.Legend.GLab(GroupPos).Title, _dialogMode)
-                    Case GetButton113().Name
+                    Case Button113.Name
                         _currentCode = 201
-                        Btn = GetButton113()
+                        Btn = Button113
                         AxisHelper.EditTickmark(0, Btn, _pieChart.Axis(0).Line, _pieChart.Axis(0).TickMajor, StringTable.ReadString(50646), 0, _dialogMode)
-                        SetButton112(DirectCast(Btn, ButtonNC))
-                    Case GetButton12().Name
+                        Button112 = DirectCast(Btn, ButtonNC)
+                    Case Button12.Name
                         _currentCode = 202
-                        Btn = GetButton12()
+                        Btn = Button12
                         AxisHelper.EditTickmark(0, Btn, _pieChart.Axis(0).Line, _pieChart.Axis(0).TickMinor, StringTable.ReadString(50695), 0, _dialogMode)
-                        SetButton122(DirectCast(Btn, ButtonNC))
-                    Case GetButton5().Name
+                        Button122 = DirectCast(Btn, ButtonNC)
+                    Case Button5.Name
                         _currentCode = 203
-                        Btn = GetButton5()
+                        Btn = Button5
                         AxisHelper.EditTickmark(0, Btn, _pieChart.Axis(1).Line, _pieChart.Axis(1).TickMajor, StringTable.ReadString(50744), 0, _dialogMode)
-                        SetButton5(DirectCast(Btn, ButtonNC))
-                    Case GetButton4().Name
+                        Button5 = DirectCast(Btn, ButtonNC)
+                    Case Button4.Name
                         _currentCode = 204
-                        Btn = GetButton4()
+                        Btn = Button4
                         AxisHelper.EditTickmark(0, Btn, _pieChart.Axis(1).Line, _pieChart.Axis(1).TickMinor, StringTable.ReadString(50795), 0, _dialogMode)
-                        SetButton4(DirectCast(Btn, ButtonNC))
-                    Case GetButton10().Name
+                        Button4 = DirectCast(Btn, ButtonNC)
+                    Case Button10.Name
                         _currentCode = 205
-                        Btn = GetButton10()
+                        Btn = Button10
                         AxisHelper.EditTickmark(0, Btn, _pieChart.Axis(2).Line, _pieChart.Axis(2).TickMajor, StringTable.ReadString(50846), 1, _dialogMode)
-                        SetButton10(DirectCast(Btn, ButtonNC))
-                    Case GetButton093().Name
+                        Button10 = DirectCast(Btn, ButtonNC)
+                    Case Button093.Name
                         _currentCode = 206
-                        Btn = GetButton093()
+                        Btn = Button093
                         AxisHelper.EditTickmark(0, Btn, _pieChart.Axis(2).Line, _pieChart.Axis(2).TickMinor, StringTable.ReadString(50893), 1, _dialogMode)
-                        SetButton09(DirectCast(Btn, ButtonNC))
-                    Case GetButton7().Name
+                        Button09 = DirectCast(Btn, ButtonNC)
+                    Case Button7.Name
                         _currentCode = 207
-                        Btn = GetButton7()
+                        Btn = Button7
                         AxisHelper.EditTickmark(0, Btn, _pieChart.Axis(3).Line, _pieChart.Axis(3).TickMajor, StringTable.ReadString(50940), 1, _dialogMode)
-                        SetButton7(DirectCast(Btn, ButtonNC))
-                    Case GetButton62().Name
+                        Button7 = DirectCast(Btn, ButtonNC)
+                    Case Button62.Name
                         _currentCode = 208
-                        Btn = GetButton62()
+                        Btn = Button62
                         AxisHelper.EditTickmark(0, Btn, _pieChart.Axis(3).Line, _pieChart.Axis(3).TickMinor, StringTable.ReadString(50993), 1, _dialogMode)
-                        SetButton6(DirectCast(Btn, ButtonNC))
+                        Button6 = DirectCast(Btn, ButtonNC)
                     ' Either of two buttons opens the same dialog for axes 2 and 3. The next Case
                     ' does the same for axes 0 and 1.
-                    Case GetButtonNC82().Name, Button01.Name
+                    Case ButtonNC82.Name, Button01.Name
                         'Horizontal and Vertical Axis Value Position
                         _currentCode = 217
                         AxisHelper.EditAxisNumberPosition(_pieChart.Axis(2), _pieChart.Axis(3), _majorAxis23Flag, _minorAxis23Flag, StringTable.ReadString(51398), _dialogMode, False)
-                    Case GetButtonNC84().Name, Button02.Name
+                    Case ButtonNC84.Name, Button02.Name
                         _currentCode = 218
                         AxisHelper.EditAxisNumberPosition(_pieChart.Axis(0), _pieChart.Axis(1), _majorAxis01Flag, _minorAxis01Flag, StringTable.ReadString(51463), _dialogMode, False)
                     ' Both buttons open the same extend dialog on _pieChart.Meta; only the
                     ' recorded code differs.
-                    Case GetButtonNC90().Name
+                    Case ButtonNC90.Name
                         _currentCode = 219
                         PlotFormFactory.ShowAxisExtendDialog(_pieChart.Meta, StringTable.ReadString(51528), _dialogMode)
-                    Case GetButtonNC88().Name
+                    Case ButtonNC88.Name
                         _currentCode = 220
                         PlotFormFactory.ShowAxisExtendDialog(_pieChart.Meta, StringTable.ReadString(51528), _dialogMode)
                     Case ButtonThree.Name
                         _currentCode = 321
                         ' The comment edited is the one at the selected row + 1.
                         AxisHelper.EditTextButton(ButtonThree, _pieChart.Labs.Comments(GetCheckedListBox20().SelectedIndex + 1), StringTable.ReadString(51897), _dialogMode)
-                    Case GetBtnValueFormat().Name
+                    Case BtnValueFormat.Name
                         _currentCode = 322
                         AxisHelper.EditNumberFormat(StringTable.ReadString(314153), _pieChart.LegendLabelsValues.LabelFormat, _dialogMode)
-                    Case GetBtnPercentFormat().Name
+                    Case BtnPercentFormat.Name
                         _currentCode = 323
                         AxisHelper.EditNumberFormat(StringTable.ReadString(314190), _pieChart.LegendLabelsPercents.LabelFormat, _dialogMode)
                     Case ButtonOne.Name

@@ -12,20 +12,20 @@ Partial Public NotInheritable Class PieChartFrm
         ' This skips TextChanged events raised while the form is still filling its controls.
         If _isLoaded Then
             Select Case CType(sender, ComboBox).Name
-                Case GetComboBox07().Name : _pieChart.Axis(0).Label.Text = GetComboBox07().Text
-                Case GetComboBox02().Name : _pieChart.Axis(1).Label.Text = GetComboBox02().Text
-                Case GetComboBox08().Name : _pieChart.Axis(2).Label.Text = GetComboBox08().Text
-                Case GetComboBox012().Name : _pieChart.Axis(3).Label.Text = GetComboBox012().Text
-                Case GetComboBox06().Name : _pieChart.Labs.Title1(2).Text = GetComboBox06().Text
-                Case GetComboBox05().Name : _pieChart.Labs.Title2(2).Text = GetComboBox05().Text
-                Case GetComboBox04().Name : _pieChart.Labs.Title1(3).Text = GetComboBox04().Text
-                Case GetComboBox03().Name : _pieChart.Labs.Title2(3).Text = GetComboBox03().Text
-                Case GetComboBox6().Name : _pieChart.Labs.Title1(0).Text = GetComboBox6().Text
-                Case GetComboBox5().Name : _pieChart.Labs.Title2(0).Text = GetComboBox5().Text
-                Case GetComboBox42().Name : _pieChart.Labs.Title1(1).Text = GetComboBox42().Text
-                Case GetComboBox32().Name : _pieChart.Labs.Title2(1).Text = GetComboBox32().Text
-                Case GetComboBox022().Name : _pieChart.Legend.Label.Text = GetComboBox022().Text
-                Case GetComboBox62().Name : _pieChart.Legend.Label2.Text = GetComboBox62().Text
+                Case ComboBox07.Name : _pieChart.Axis(0).Label.Text = ComboBox07.Text
+                Case ComboBox02.Name : _pieChart.Axis(1).Label.Text = ComboBox02.Text
+                Case ComboBox08.Name : _pieChart.Axis(2).Label.Text = ComboBox08.Text
+                Case ComboBox012.Name : _pieChart.Axis(3).Label.Text = ComboBox012.Text
+                Case ComboBox06.Name : _pieChart.Labs.Title1(2).Text = ComboBox06.Text
+                Case ComboBox05.Name : _pieChart.Labs.Title2(2).Text = ComboBox05.Text
+                Case ComboBox04.Name : _pieChart.Labs.Title1(3).Text = ComboBox04.Text
+                Case ComboBox03.Name : _pieChart.Labs.Title2(3).Text = ComboBox03.Text
+                Case ComboBox6.Name : _pieChart.Labs.Title1(0).Text = ComboBox6.Text
+                Case ComboBox5.Name : _pieChart.Labs.Title2(0).Text = ComboBox5.Text
+                Case ComboBox42.Name : _pieChart.Labs.Title1(1).Text = ComboBox42.Text
+                Case ComboBox32.Name : _pieChart.Labs.Title2(1).Text = ComboBox32.Text
+                Case ComboBox022.Name : _pieChart.Legend.Label.Text = ComboBox022.Text
+                Case ComboBox62.Name : _pieChart.Legend.Label2.Text = ComboBox62.Text
                 ' Axes 0 and 1 share one set of limit and line settings, as do axes 3 and 2. The
                 ' value is written to the first axis and then copied to its partner.
                 Case ComboBox09.Name : _pieChart.Axis(0).Ref.MaxHold = ComboBox09.Text : _pieChart.Axis(1).Ref.MaxHold = _pieChart.Axis(0).Ref.MaxHold
@@ -74,7 +74,7 @@ Partial Public NotInheritable Class PieChartFrm
                 ' The check list is 0-based and GroupOrder is 1-based. GroupOrder maps a list
                 ' position to its group in GLab.
                 Dim Good As LegendStructures.LegendGroupType() = _pieChart.Legend.GLab, Ord As Integer() = _pieChart.Legend.GroupOrder, I As Integer = e.Index + 1
-                If e.NewValue = CheckState.Unchecked Then Good(Ord(I)).Show = 0 : GetPanel3().Enabled = False Else Good(Ord(I)).Show = 1 : GetPanel3().Enabled = True
+                If e.NewValue = CheckState.Unchecked Then Good(Ord(I)).Show = 0 : Panel3.Enabled = False Else Good(Ord(I)).Show = 1 : Panel3.Enabled = True
                 StartBackgroundRender()
             Case GetCheckedList18().Name
                 ' Column here is a 1-based label group index, not a list position.
@@ -82,22 +82,22 @@ Partial Public NotInheritable Class PieChartFrm
                 Select Case What
                     Case Enums._CustomLabelType.Label
                         Dim Good As LegendStructures.LegendPieLabelGroupType() = _pieChart.LegendLabelsOut.GLab
-                        If e.NewValue = CheckState.Unchecked Then Good(Column).Show = 0 : GetPanelSlot55().Enabled = False Else Good(Column).Show = 1 : GetPanelSlot55().Enabled = True
+                        If e.NewValue = CheckState.Unchecked Then Good(Column).Show = 0 : PanelSlot55.Enabled = False Else Good(Column).Show = 1 : PanelSlot55.Enabled = True
                     Case Enums._CustomLabelType.Value
                         Dim Good As LegendStructures.LegendPieLabelGroupType() = _pieChart.LegendLabelsValues.GLab
-                        If e.NewValue = CheckState.Unchecked Then Good(Column).Show = 0 : GetPanelSlot55().Enabled = False Else Good(Column).Show = 1 : GetPanelSlot55().Enabled = True
+                        If e.NewValue = CheckState.Unchecked Then Good(Column).Show = 0 : PanelSlot55.Enabled = False Else Good(Column).Show = 1 : PanelSlot55.Enabled = True
                     Case Enums._CustomLabelType.Percent
                         Dim Good As LegendStructures.LegendPieLabelGroupType() = _pieChart.LegendLabelsPercents.GLab
-                        If e.NewValue = CheckState.Unchecked Then Good(Column).Show = 0 : GetPanelSlot55().Enabled = False Else Good(Column).Show = 1 : GetPanelSlot55().Enabled = True
+                        If e.NewValue = CheckState.Unchecked Then Good(Column).Show = 0 : PanelSlot55.Enabled = False Else Good(Column).Show = 1 : PanelSlot55.Enabled = True
                 End Select
                 StartBackgroundRender()
             Case GetCheckedList96().Name
                 Dim Good As LegendStructures.ConnectingLineGroupType() = _pieChart.ConnectingLines.GLine, I As Integer = e.Index + 1
-                If e.NewValue = CheckState.Unchecked Then Good(I).Show = 0 : GetPanel78().Enabled = False Else Good(I).Show = 1 : GetPanel78().Enabled = True
+                If e.NewValue = CheckState.Unchecked Then Good(I).Show = 0 : Panel78.Enabled = False Else Good(I).Show = 1 : Panel78.Enabled = True
                 StartBackgroundRender()
             Case GetCheckedListBox16().Name
                 Dim Good As LegendStructures.ActiveLineStructure() = _pieChart.Line, I As Integer = e.Index + 1
-                If e.NewValue = CheckState.Unchecked Then Good(I).Active = 0 : GetPanelEighth().Enabled = False Else Good(I).Active = 1 : GetPanelEighth().Enabled = True
+                If e.NewValue = CheckState.Unchecked Then Good(I).Active = 0 : PanelEighth.Enabled = False Else Good(I).Active = 1 : PanelEighth.Enabled = True
                 StartBackgroundRender()
             Case GetCheckedListBox18().Name
                 Dim Good As LegendStructures.SymbolRefStructure() = _pieChart.ExtraSymbols.Ref, I As Integer = e.Index + 1

@@ -16,36 +16,36 @@ Partial Public NotInheritable Class PieChartFrm
                 CType(d, TextBox).Modified = False
                 Dim j As Integer
                 Select Case CType(d, TextBox).Name
-                    Case CType(GetTextBoxFourth(), Control).Name
+                    Case CType(TextBoxFourth, Control).Name
                         ' List positions start at 0 but the chart collections are indexed from
                         ' SelectedIndex + 1.
-                        Me._pieChart.Line(GetCheckedListBox16().SelectedIndex + 1).X1 = CType(GetTextBoxFourth(), TextBox).Text
-                    Case CType(GetTextBoxSecond(), Control).Name
-                        Me._pieChart.Line(GetCheckedListBox16().SelectedIndex + 1).X2 = CType(GetTextBoxSecond(), TextBox).Text
-                    Case CType(GetTextBoxThird(), Control).Name
-                        Me._pieChart.Line(GetCheckedListBox16().SelectedIndex + 1).Y1 = CType(GetTextBoxThird(), TextBox).Text
-                    Case CType(GetTextBoxFirst(), Control).Name
-                        Me._pieChart.Line(GetCheckedListBox16().SelectedIndex + 1).Y2 = CType(GetTextBoxFirst(), TextBox).Text
-                    Case CType(get_TextBoxOne(), Control).Name
-                        Me._pieChart.Labs.Comments(GetCheckedListBox20().SelectedIndex + 1).Text = CType(get_TextBoxOne(), TextBox).Text
+                        Me._pieChart.Line(GetCheckedListBox16().SelectedIndex + 1).X1 = CType(TextBoxFourth, TextBox).Text
+                    Case CType(TextBoxSecond, Control).Name
+                        Me._pieChart.Line(GetCheckedListBox16().SelectedIndex + 1).X2 = CType(TextBoxSecond, TextBox).Text
+                    Case CType(TextBoxThird, Control).Name
+                        Me._pieChart.Line(GetCheckedListBox16().SelectedIndex + 1).Y1 = CType(TextBoxThird, TextBox).Text
+                    Case CType(TextBoxFirst, Control).Name
+                        Me._pieChart.Line(GetCheckedListBox16().SelectedIndex + 1).Y2 = CType(TextBoxFirst, TextBox).Text
+                    Case CType(TextBoxOne, Control).Name
+                        Me._pieChart.Labs.Comments(GetCheckedListBox20().SelectedIndex + 1).Text = CType(TextBoxOne, TextBox).Text
                         ' Keeps the list caption matching the comment's new text.
-                        GetCheckedListBox20().Items(GetCheckedListBox20().SelectedIndex) = CType(get_TextBoxOne(), TextBox).Text
-                    Case CType(get_TextBoxThree(), Control).Name
+                        GetCheckedListBox20().Items(GetCheckedListBox20().SelectedIndex) = CType(TextBoxOne, TextBox).Text
+                    Case CType(TextBoxThree, Control).Name
                         ' Location is stored per layout type, so only the slot for the comment's
                         ' current LayType changes.
-                        Me._pieChart.Labs.Comments(GetCheckedListBox20().SelectedIndex + 1).LocationV(Me._pieChart.Labs.Comments(GetCheckedListBox20().SelectedIndex + 1).LayType) = CType(get_TextBoxThree(), TextBox).Text
-                    Case CType(get_TextBoxTwo(), Control).Name
-                        Me._pieChart.Labs.Comments(GetCheckedListBox20().SelectedIndex + 1).LocationH(Me._pieChart.Labs.Comments(GetCheckedListBox20().SelectedIndex + 1).LayType) = CType(get_TextBoxTwo(), TextBox).Text
-                    Case CType(get_TextBoxFive(), Control).Name
+                        Me._pieChart.Labs.Comments(GetCheckedListBox20().SelectedIndex + 1).LocationV(Me._pieChart.Labs.Comments(GetCheckedListBox20().SelectedIndex + 1).LayType) = CType(TextBoxThree, TextBox).Text
+                    Case CType(TextBoxTwo, Control).Name
+                        Me._pieChart.Labs.Comments(GetCheckedListBox20().SelectedIndex + 1).LocationH(Me._pieChart.Labs.Comments(GetCheckedListBox20().SelectedIndex + 1).LayType) = CType(TextBoxTwo, TextBox).Text
+                    Case CType(TextBoxFive, Control).Name
                         j = GetCheckedListBox18().SelectedIndex + 1
-                        Me._pieChart.ExtraSymbols.Ref(j).LocationX = CType(get_TextBoxFive(), TextBox).Text
-                    Case CType(get_TextBoxFour(), Control).Name
+                        Me._pieChart.ExtraSymbols.Ref(j).LocationX = CType(TextBoxFive, TextBox).Text
+                    Case CType(TextBoxFour, Control).Name
                         j = GetCheckedListBox18().SelectedIndex + 1
-                        Me._pieChart.ExtraSymbols.Ref(j).LocationY = CType(get_TextBoxFour(), TextBox).Text
-                    Case CType(get_TextBoxSix(), Control).Name
+                        Me._pieChart.ExtraSymbols.Ref(j).LocationY = CType(TextBoxFour, TextBox).Text
+                    Case CType(TextBoxSix, Control).Name
                         ' GroupOrder maps the displayed list position to the stored legend group.
                         j = _pieChart.Legend.GroupOrder(GetCheckedListBox12().SelectedIndex + 1)
-                        _pieChart.Legend.GLab(j).TxT.Text = CType(get_TextBoxSix(), TextBox).Text
+                        _pieChart.Legend.GLab(j).TxT.Text = CType(TextBoxSix, TextBox).Text
                     Case CType(GetTextBox10(), Control).Name
                         j = GetCheckedList18().SelectedIndex + 1
                         ResolveLegendLabel(j, aLab, o)
@@ -59,9 +59,9 @@ Partial Public NotInheritable Class PieChartFrm
                             Case Enums._CustomLabelType.Percent
                                 Me._pieChart.LegendLabelsPercents.GLab(o).TxT.Text = CType(GetTextBox10(), TextBox).Text
                         End Select
-                    Case CType(GetTextBoxNC26(), Control).Name
+                    Case CType(TextBoxNC26, Control).Name
                         j = _pieChart.Legend.GroupOrder(GetCheckedListBox12().SelectedIndex + 1)
-                        _pieChart.Legend.GLab(j).Title.Text = CType(GetTextBoxNC26(), TextBox).Text
+                        _pieChart.Legend.GLab(j).Title.Text = CType(TextBoxNC26, TextBox).Text
                     ' Other boxes store no text. They only refill the item lists from the current
                     ' selections.
                     Case Else

@@ -57,105 +57,105 @@ Partial Public NotInheritable Class PieChartFrm
                 'Groups
 
                 '---------- Use Labs.Comments indirectly instead of the Right Labels so that it doesn't get messed up by groups
-                Case get_SpinBoxOne().Name
+                Case SpinBoxOne.Name
                     ' Comments is indexed from 1, so the list row is shifted up by one. For
                     ' example, the third row has SelectedIndex 2 and maps to Comments(3). With no
                     ' row selected, SelectedIndex is -1 and K becomes 0.
                     K = GetCheckedListBox20().SelectedIndex + 1
-                    K1 = get_SpinBoxOne().Value
+                    K1 = SpinBoxOne.Value
                     ' Rotation is kept per layout type. Only the slot for the comment's current
                     ' LayType changes, so values stored for other layout types stay as they are.
                     _pieChart.Labs.Comments(K).Rotation(_pieChart.Labs.Comments(K).LayType) = K1
 
-                Case get_SpinBoxTwo().Name
+                Case SpinBoxTwo.Name
                     K = GetCheckedListBox20().SelectedIndex + 1
-                    K2 = get_SpinBoxTwo().Value
+                    K2 = SpinBoxTwo.Value
                     _pieChart.Labs.Comments(K).ShiftV(_pieChart.Labs.Comments(K).LayType) = K2
 
-                Case get_SpinBoxThree().Name
+                Case SpinBoxThree.Name
                     K = GetCheckedListBox20().SelectedIndex + 1
-                    K3 = get_SpinBoxThree().Value
+                    K3 = SpinBoxThree.Value
                     _pieChart.Labs.Comments(K).ShiftH(_pieChart.Labs.Comments(K).LayType) = K3
 
-                Case GetExplodeOffsetSpin().Name
-                    _pieChart.PlotData.DataWidth = GetExplodeOffsetSpin().Value
+                Case ExplodeOffsetSpin.Name
+                    _pieChart.PlotData.DataWidth = ExplodeOffsetSpin.Value
 
-                Case GetLabelOffsetSpin().Name
-                    _pieChart.PlotData.DataHeight = GetLabelOffsetSpin().Value
+                Case LabelOffsetSpin.Name
+                    _pieChart.PlotData.DataHeight = LabelOffsetSpin.Value
 
                 Case SliceSpin().Name
                     _pieChart.PlotData.StartAngle = SliceSpin().Value
 
-                Case GetSpinBox10().Name
-                    _pieChart.Legend.MarginInside(0) = GetSpinBox10().Value
+                Case SpinBox10.Name
+                    _pieChart.Legend.MarginInside(0) = SpinBox10.Value
 
-                Case GetSpinBox9().Name
-                    _pieChart.Legend.MarginInside(1) = GetSpinBox9().Value
+                Case SpinBox9.Name
+                    _pieChart.Legend.MarginInside(1) = SpinBox9.Value
 
-                Case GetSpinBox8().Name
-                    _pieChart.Legend.MarginInside(2) = GetSpinBox8().Value
+                Case SpinBox8.Name
+                    _pieChart.Legend.MarginInside(2) = SpinBox8.Value
 
-                Case GetSpinBox7().Name
-                    _pieChart.Legend.MarginInside(3) = GetSpinBox7().Value
+                Case SpinBox7.Name
+                    _pieChart.Legend.MarginInside(3) = SpinBox7.Value
 
-                Case GetSpinBox6().Name
-                    _pieChart.Legend.MarginInsideBetweenColumns = GetSpinBox6().Value
+                Case SpinBox6.Name
+                    _pieChart.Legend.MarginInsideBetweenColumns = SpinBox6.Value
 
-                Case GetSpinBoxNC8().Name
-                    _pieChart.Legend.MarginBetweenRowSections = GetSpinBoxNC8().Value
+                Case spinBoxNC8.Name
+                    _pieChart.Legend.MarginBetweenRowSections = spinBoxNC8.Value
 
-                Case GetSpinBox11().Name
-                    _pieChart.Legend.MarginInsideBetweenSymText = GetSpinBox11().Value
+                Case SpinBox11.Name
+                    _pieChart.Legend.MarginInsideBetweenSymText = SpinBox11.Value
 
-                Case GetSpinBoxFirst().Name
-                    _pieChart.Legend.Margin(0) = GetSpinBoxFirst().Value
+                Case SpinBoxFirst.Name
+                    _pieChart.Legend.Margin(0) = SpinBoxFirst.Value
 
-                Case GetSpinBox3().Name
-                    _pieChart.Legend.Margin(1) = GetSpinBox3().Value
+                Case SpinBox3.Name
+                    _pieChart.Legend.Margin(1) = SpinBox3.Value
 
-                Case GetSpinBox42().Name
-                    _pieChart.Legend.Margin(2) = GetSpinBox42().Value
+                Case SpinBox42.Name
+                    _pieChart.Legend.Margin(2) = SpinBox42.Value
 
-                Case GetSpinBox5().Name
-                    _pieChart.Legend.Margin(3) = GetSpinBox5().Value
+                Case SpinBox5.Name
+                    _pieChart.Legend.Margin(3) = SpinBox5.Value
 
-                Case GetSpinBox12().Name
-                    _pieChart.Legend.SpacingAfter = GetSpinBox12().Value
+                Case SpinBox12.Name
+                    _pieChart.Legend.SpacingAfter = SpinBox12.Value
 
-                Case GetSpinBox2().Name
-                    _pieChart.Legend.SpacingBefore = GetSpinBox2().Value
+                Case SpinBox2.Name
+                    _pieChart.Legend.SpacingBefore = SpinBox2.Value
 
-                Case GetStartAngleSpin().Name
-                    _pieChart.Legend.ShiftV = GetStartAngleSpin().Value
+                Case StartAngleSpin.Name
+                    _pieChart.Legend.ShiftV = StartAngleSpin.Value
 
-                Case GetGapWidthSpin().Name
-                    _pieChart.Legend.ShiftH = GetGapWidthSpin().Value
+                Case GapWidthSpin.Name
+                    _pieChart.Legend.ShiftH = GapWidthSpin.Value
 
                     '---------- Use GLab indirectly instead of displacement by groups
 
-                Case GetSpinBox36().Name
+                Case SpinBox36.Name
                     ' These three boxes write only to GLab(0). The per-label entries reached
                     ' through GetCheckedList18 further down are left unchanged.
-                    _pieChart.LegendLabelsOut.GLab(0).TxT.ExtraRadius(0) = GetSpinBox36().Value
+                    _pieChart.LegendLabelsOut.GLab(0).TxT.ExtraRadius(0) = SpinBox36.Value
 
-                Case GetSpinBox40().Name
-                    _pieChart.LegendLabelsValues.GLab(0).TxT.ExtraRadius(0) = GetSpinBox40().Value
+                Case SpinBox40.Name
+                    _pieChart.LegendLabelsValues.GLab(0).TxT.ExtraRadius(0) = SpinBox40.Value
 
-                Case GetSpinBox68().Name
-                    _pieChart.LegendLabelsPercents.GLab(0).TxT.ExtraRadius(0) = GetSpinBox68().Value
+                Case SpinBox68.Name
+                    _pieChart.LegendLabelsPercents.GLab(0).TxT.ExtraRadius(0) = SpinBox68.Value
 
-                Case get_SpinBoxFour().Name
-                    _pieChart.Legend.GLab(0).SymbolSize = get_SpinBoxFour().Value
+                Case SpinBoxFour.Name
+                    _pieChart.Legend.GLab(0).SymbolSize = SpinBoxFour.Value
 
-                Case GetSpinBoxThird().Name
+                Case SpinBoxThird.Name
                     ' The list row is not the group index. GroupOrder maps the 1-based row to the
                     ' group, so the second row edits GLab(GroupOrder(2)).
                     G = _pieChart.Legend.GroupOrder(GetCheckedListBox12().SelectedIndex + 1)
-                    _pieChart.Legend.GLab(G).SymbolSize = GetSpinBoxThird().Value
+                    _pieChart.Legend.GLab(G).SymbolSize = SpinBoxThird.Value
 
-                Case GetSpinBoxNC4().Name
+                Case SpinBoxNC4.Name
                     I = _pieChart.Legend.GroupOrder(GetCheckedListBox12().SelectedIndex + 1)
-                    _pieChart.Legend.GLab(I).VerticalSpace = GetSpinBoxNC4().Value
+                    _pieChart.Legend.GLab(I).VerticalSpace = SpinBoxNC4.Value
 
                 Case GetSpinBox322().Name
                     J = GetCheckedList18().SelectedIndex + 1
@@ -172,24 +172,24 @@ Partial Public NotInheritable Class PieChartFrm
                             _pieChart.LegendLabelsPercents.GLab(LocalIndex).TxT.ExtraRadius(0) = GetSpinBox322().Value
                     End Select
 
-                Case GetSpinBox86().Name
+                Case SpinBox86.Name
                     P = GetCheckedList96().SelectedIndex + 1
                     ' GLine is indexed from 1, so the same row-plus-one mapping as Comments
                     ' applies. All four connecting-line boxes edit the line selected in
                     ' GetCheckedList96.
-                    _pieChart.ConnectingLines.GLine(P).ShiftStartX = GetSpinBox86().Value
+                    _pieChart.ConnectingLines.GLine(P).ShiftStartX = SpinBox86.Value
 
-                Case GetSpinBox82().Name
+                Case SpinBox82.Name
                     K = GetCheckedList96().SelectedIndex + 1
-                    _pieChart.ConnectingLines.GLine(K).ShiftStartY = GetSpinBox82().Value
+                    _pieChart.ConnectingLines.GLine(K).ShiftStartY = SpinBox82.Value
 
-                Case GetSpinCustomLineShiftEndX().Name
+                Case SpinCustomLineShiftEndX.Name
                     ShiftEndX = GetCheckedList96().SelectedIndex + 1
-                    _pieChart.ConnectingLines.GLine(ShiftEndX).ShiftEndX = GetSpinCustomLineShiftEndX().Value
+                    _pieChart.ConnectingLines.GLine(ShiftEndX).ShiftEndX = SpinCustomLineShiftEndX.Value
 
-                Case GetSpinCustomLineShiftEndY().Name
+                Case SpinCustomLineShiftEndY.Name
                     ShiftEndY = GetCheckedList96().SelectedIndex + 1
-                    _pieChart.ConnectingLines.GLine(ShiftEndY).ShiftEndY = GetSpinCustomLineShiftEndY().Value
+                    _pieChart.ConnectingLines.GLine(ShiftEndY).ShiftEndY = SpinCustomLineShiftEndY.Value
 
                 Case GetSpinBox222().Name
                     ' Here ShiftStartX holds the 1-based row of GetCheckedList18, not a shift
@@ -231,34 +231,34 @@ Partial Public NotInheritable Class PieChartFrm
 
 
                 'Plots
-                Case GetSpinBox1().Name
-                    _pieChart.PlotData.Margin(2) = GetSpinBox1().Value
+                Case SpinBox1.Name
+                    _pieChart.PlotData.Margin(2) = SpinBox1.Value
 
-                Case GetSpinBox22().Name
-                    _pieChart.PlotData.Margin(3) = GetSpinBox22().Value
+                Case SpinBox22.Name
+                    _pieChart.PlotData.Margin(3) = SpinBox22.Value
 
-                Case GetSpinBox4().Name
-                    _pieChart.PlotData.Margin(0) = GetSpinBox4().Value
+                Case SpinBox4.Name
+                    _pieChart.PlotData.Margin(0) = SpinBox4.Value
 
-                Case GetSpinBox32().Name
-                    _pieChart.PlotData.Margin(1) = GetSpinBox32().Value
+                Case SpinBox32.Name
+                    _pieChart.PlotData.Margin(1) = SpinBox32.Value
 
-                Case GetPieSizeSpin().Name
-                    _pieChart.PlotData.BackgroundTransparency = GetPieSizeSpin().Value
+                Case PieSizeSpin.Name
+                    _pieChart.PlotData.BackgroundTransparency = PieSizeSpin.Value
 
-                Case GetSpinBoxNc01().Name
-                    _pieChart.PlotData.InteriorTransparency = GetSpinBoxNc01().Value
+                Case SpinBoxNc01.Name
+                    _pieChart.PlotData.InteriorTransparency = SpinBoxNc01.Value
 
-                Case GetLineWidthSpin().Name
-                    _pieChart.Legend.Transparency = GetLineWidthSpin().Value
+                Case LineWidthSpin.Name
+                    _pieChart.Legend.Transparency = LineWidthSpin.Value
 
                     'Rows and Columns
 
-                Case GetSpinBoxSecond().Name
+                Case SpinBoxSecond.Name
                     ' _exYRangeChanged is set to 1 before NumGroups changes. Nothing in this
                     ' routine ever clears it again.
                     _exYRangeChanged = 1
-                    _pieChart.DataLimits.NumGroups = GetSpinBoxSecond().Value
+                    _pieChart.DataLimits.NumGroups = SpinBoxSecond.Value
 
             End Select
 

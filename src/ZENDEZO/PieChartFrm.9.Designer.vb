@@ -2,60 +2,10 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class PieChartFrm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents _spinBoxNC18 As RenlevoControls.SpinBoxNC
-    Friend WithEvents _labelNC89 As RenlevoControls.LabelNC
-    Friend WithEvents _checkBoxNC9 As RenlevoControls.CheckBoxNC
-    Friend WithEvents _panelNC89 As RenlevoControls.PanelNC
-    Friend WithEvents _buttonNC11 As RenlevoControls.ButtonNC
-    Friend WithEvents _panelNC90 As RenlevoControls.PanelNC
-    Friend WithEvents _buttonNC12 As RenlevoControls.ButtonNC
-    Friend WithEvents _panelNC91 As RenlevoControls.PanelNC
-    Friend WithEvents _textBoxNC2 As RenlevoControls.TextBoxNC
-    Friend WithEvents _checkBoxNC10 As RenlevoControls.CheckBoxNC
-    Friend WithEvents _checkBoxNC11 As RenlevoControls.CheckBoxNC
-    Friend WithEvents _checkBoxNC12 As RenlevoControls.CheckBoxNC
-    Friend WithEvents _headingUnderline32 As RenlevoControls.HeadingUnderline
-    Friend WithEvents _checkedListBox1 As System.Windows.Forms.CheckedListBox
-    Friend WithEvents _panelNC93 As RenlevoControls.PanelNC
-    Friend WithEvents _labelNC90 As RenlevoControls.LabelNC
-    Friend WithEvents _comboBoxNC12 As RenlevoControls.ComboBoxNC
-    Friend WithEvents _labelNC91 As RenlevoControls.LabelNC
-    Friend WithEvents _labelNC92 As RenlevoControls.LabelNC
-    Friend WithEvents _spinBoxNC19 As RenlevoControls.SpinBoxNC
-    Friend WithEvents _comboBoxNC13 As RenlevoControls.ComboBoxNC
-    Friend WithEvents _labelNC93 As RenlevoControls.LabelNC
-    Friend WithEvents _headingUnderline33 As RenlevoControls.HeadingUnderline
-    Friend WithEvents _panelNC94 As RenlevoControls.PanelNC
-    Friend WithEvents _panelNC95 As RenlevoControls.PanelNC
-    Friend WithEvents _labelNC94 As RenlevoControls.LabelNC
-    Friend WithEvents _comboBoxNC14 As RenlevoControls.ComboBoxNC
-    Friend WithEvents _labelNC95 As RenlevoControls.LabelNC
-    Friend WithEvents _comboBoxNC15 As RenlevoControls.ComboBoxNC
-    Friend WithEvents _buttonNC13 As RenlevoControls.ButtonNC
-    Friend WithEvents _buttonNC14 As RenlevoControls.ButtonNC
-    Friend WithEvents _checkBoxNC13 As RenlevoControls.CheckBoxNC
-    Friend WithEvents _headingUnderline34 As RenlevoControls.HeadingUnderline
     Friend WithEvents _tabPage10b As System.Windows.Forms.TabPage
-    Friend WithEvents _tabPage11 As System.Windows.Forms.TabPage
     Friend WithEvents _tabPage12b As System.Windows.Forms.TabPage
-    Friend WithEvents _panelNC97 As RenlevoControls.PanelNC
-    Friend WithEvents _labelNC96 As RenlevoControls.LabelNC
-    Friend WithEvents _comboBoxNC16 As RenlevoControls.ComboBoxNC
-    Friend WithEvents _labelNC97 As RenlevoControls.LabelNC
-    Friend WithEvents _comboBoxNC17 As RenlevoControls.ComboBoxNC
-    Friend WithEvents _buttonNC15 As RenlevoControls.ButtonNC
-    Friend WithEvents _buttonNC16 As RenlevoControls.ButtonNC
-    Friend WithEvents _checkBoxNC14 As RenlevoControls.CheckBoxNC
-    Friend WithEvents _headingUnderline35 As RenlevoControls.HeadingUnderline
-    Friend WithEvents _panelNC119 As RenlevoControls.PanelNC
-    Friend WithEvents _headingUnderline45 As RenlevoControls.HeadingUnderline
-    Friend WithEvents _panelNC125 As RenlevoControls.PanelNC
-    Friend WithEvents _headingUnderline47 As RenlevoControls.HeadingUnderline
-    Friend WithEvents _panelNC98 As RenlevoControls.PanelNC
     Friend WithEvents _dropDownGLabelColorSourcePieOut As RenlevoControls.ComboBoxNC
     Friend WithEvents _btnGLabelFontPieOut As RenlevoControls.ButtonNC
     Friend WithEvents _checkLegendShowGroupsPieOut As RenlevoControls.CheckBoxNC
-    Friend WithEvents _panelNC99 As RenlevoControls.PanelNC
-    Friend WithEvents _panelNC100 As RenlevoControls.PanelNC
 End Class
 End Namespace

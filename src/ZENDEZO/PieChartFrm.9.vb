@@ -29,79 +29,79 @@ Namespace ZENDEZO
           ' the codes run 0 to 16 but skip 12. Inside 1 uses only 0 to 5, 7, 10 and 12. Any table
           ' that reads these codes must stay in step with this one.
           Select Case CType(sender, RadioButton).Name
-            Case GetRadioButtonThirteenth().Name
+            Case RadioButtonThirteenth.Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 0
-            Case GetRadioButtonTwelfth().Name
+            Case RadioButtonTwelfth.Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 1
-            Case GetRadioButtonEleventh().Name
+            Case RadioButtonEleventh.Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 2
-            Case GetRadioButtonTenth().Name
+            Case RadioButtonTenth.Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 3
-            Case GetRadioButtonNinth().Name
+            Case RadioButtonNinth.Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 4
-            Case GetRadioButtonEighth().Name
+            Case RadioButtonEighth.Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 5
-            Case GetRadioButtonFourth().Name
+            Case RadioButtonFourth.Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 6
-            Case GetRadioButtonThird().Name
+            Case RadioButtonThird.Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 7
-            Case GetRadioButtonSecond().Name
+            Case RadioButtonSecond.Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 8
-            Case GetRadioButtonSeventh().Name
+            Case RadioButtonSeventh.Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 9
-            Case GetRadioButtonSixth().Name
+            Case RadioButtonSixth.Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 10
-            Case GetRadioButtonFifth().Name
+            Case RadioButtonFifth.Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 11
-            Case GetRadioButton4().Name
+            Case RadioButton4.Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 13
-            Case GetRadioButton3().Name
+            Case RadioButton3.Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 14
-            Case GetRadioButton2().Name
+            Case RadioButton2.Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 15
-            Case GetRadioButton1().Name
+            Case RadioButton1.Name
               _pieChart.Legend.Inside = 0
               _pieChart.Legend.Position = 16
-            Case GetRadioButtonFirst().Name
+            Case RadioButtonFirst.Name
               _pieChart.Legend.Inside = 1
               _pieChart.Legend.Position = 0
-            Case GetRadioButtonTwentyFirst().Name
+            Case RadioButtonTwentyFirst.Name
               _pieChart.Legend.Inside = 1
               _pieChart.Legend.Position = 1
-            Case GetRadioButtonTwentieth().Name
+            Case RadioButtonTwentieth.Name
               _pieChart.Legend.Inside = 1
               _pieChart.Legend.Position = 2
-            Case GetRadioButtonSixteenth().Name
+            Case RadioButtonSixteenth.Name
               _pieChart.Legend.Inside = 1
               _pieChart.Legend.Position = 3
-            Case GetRadioButtonFifteenth().Name
+            Case RadioButtonFifteenth.Name
               _pieChart.Legend.Inside = 1
               _pieChart.Legend.Position = 4
-            Case GetRadioButtonFourteenth().Name
+            Case RadioButtonFourteenth.Name
               _pieChart.Legend.Inside = 1
               _pieChart.Legend.Position = 5
-            Case GetRadioButtonNineteenth().Name
+            Case RadioButtonNineteenth.Name
               _pieChart.Legend.Inside = 1
               _pieChart.Legend.Position = 7
-            Case GetRadioButtonEighteenth().Name
+            Case RadioButtonEighteenth.Name
               _pieChart.Legend.Inside = 1
               _pieChart.Legend.Position = 12
-            Case GetRadioButtonSeventeenth().Name
+            Case RadioButtonSeventeenth.Name
               _pieChart.Legend.Inside = 1
               _pieChart.Legend.Position = 10
           End Select
@@ -118,14 +118,14 @@ Namespace ZENDEZO
     Private Sub OnCustomModeChanged(ByVal sender As Object, ByVal e As System.EventArgs)
 
       If _isLoaded Then
-        If GetRadioExampleAuto().Checked Then
+        If RadioExampleAuto.Checked Then
           _pieChart.DataLimits.Custom = NoYes.No
           _exYRangeChanged = 1
-          GetPanelNC222().Enabled = False
+          PanelNC222.Enabled = False
         Else
           _pieChart.DataLimits.Custom = NoYes.Yes
           _exYRangeChanged = 1
-          GetPanelNC222().Enabled = True
+          PanelNC222.Enabled = True
         End If
         StartBackgroundRender()
       End If
@@ -138,7 +138,7 @@ Namespace ZENDEZO
         ' Only RadioButtonNC controls may be wired here, or the cast throws.
         If CType(sender, RenlevoControls.RadioButtonNC).Checked Then
           Select Case CType(sender, RenlevoControls.RadioButtonNC).Name
-            Case GetRadioButton54().Name
+            Case RadioButton54.Name
               ' A list index of 0 becomes item 1, so the first entry gives item 1. With no
               ' selection SelectedIndex is -1 and item becomes 0. ResolveLegendLabel turns item
               ' into a label type and an index into that type's GLab array.
@@ -156,7 +156,7 @@ Namespace ZENDEZO
                 Case Enums._CustomLabelType.Percent
                   _pieChart.LegendLabelsPercents.GLab(labelIndex).TxT.CustomRotationType = 0
               End Select
-            Case GetRadioButton52().Name
+            Case RadioButton52.Name
               Dim item As Integer = GetCheckedList18().SelectedIndex + 1
               Dim labelType As Enums._CustomLabelType
               Dim labelIndex As Integer
@@ -187,50 +187,50 @@ Namespace ZENDEZO
             _pieChart.PlotData.SliceDirection = ColorCombo().SelectedIndex
           Case SubjectCombo().Name
             _pieChart.Legend.ActiveOnlyIfMultiGroups = SubjectCombo().SelectedIndex
-          Case GetComboBox52().Name
-            _pieChart.Legend.EntryDirection = GetComboBox52().SelectedIndex
-          Case GetComboBox4().Name
-            _pieChart.Legend.NumColumns = GetComboBox4().SelectedIndex
-          Case get_ComboBoxOne().Name
-            _pieChart.Legend.GLabColorSource = get_ComboBoxOne().SelectedIndex
-          Case GetComboBoxSlot51().Name
-            _pieChart.LegendLabelsOut.GLabColorSource = GetComboBoxSlot51().SelectedIndex
-          Case GetComboBox46().Name
-            _pieChart.LegendLabelsValues.GLabColorSource = GetComboBox46().SelectedIndex
-          Case GetComboBox70().Name
-            _pieChart.LegendLabelsPercents.GLabColorSource = GetComboBox70().SelectedIndex
-          Case GetComboBox50().Name
-            _pieChart.LegendLabelsOut.GLabAngleAll = GetComboBox50().SelectedIndex
-          Case GetComboBox58().Name
-            _pieChart.LegendLabelsValues.GLabAngleAll = GetComboBox58().SelectedIndex
-          Case GetComboBox66().Name
-            _pieChart.LegendLabelsPercents.GLabAngleAll = GetComboBox66().SelectedIndex
-          Case GetDropDownGLineStart().Name
+          Case ComboBox52.Name
+            _pieChart.Legend.EntryDirection = ComboBox52.SelectedIndex
+          Case ComboBox4.Name
+            _pieChart.Legend.NumColumns = ComboBox4.SelectedIndex
+          Case ComboBoxOne.Name
+            _pieChart.Legend.GLabColorSource = ComboBoxOne.SelectedIndex
+          Case ComboBoxSlot51.Name
+            _pieChart.LegendLabelsOut.GLabColorSource = ComboBoxSlot51.SelectedIndex
+          Case ComboBox46.Name
+            _pieChart.LegendLabelsValues.GLabColorSource = ComboBox46.SelectedIndex
+          Case ComboBox70.Name
+            _pieChart.LegendLabelsPercents.GLabColorSource = ComboBox70.SelectedIndex
+          Case ComboBox50.Name
+            _pieChart.LegendLabelsOut.GLabAngleAll = ComboBox50.SelectedIndex
+          Case ComboBox58.Name
+            _pieChart.LegendLabelsValues.GLabAngleAll = ComboBox58.SelectedIndex
+          Case ComboBox66.Name
+            _pieChart.LegendLabelsPercents.GLabAngleAll = ComboBox66.SelectedIndex
+          Case DropDownGLineStart.Name
             With _pieChart.ConnectingLines.GLine(0)
-              .StartReference = GetDropDownGLineStart().SelectedIndex
+              .StartReference = DropDownGLineStart.SelectedIndex
             End With
-          Case GetDropDownGLineCustomStart().Name
+          Case DropDownGLineCustomStart.Name
             ' GLine(0) holds the start and end settings for every line. Custom lines start at 1,
             ' so list index 0 edits GLine(1).
             Dim g As Integer = GetCheckedList96().SelectedIndex + 1
             With _pieChart.ConnectingLines.GLine(g)
-              .StartReference = GetDropDownGLineCustomStart().SelectedIndex
+              .StartReference = DropDownGLineCustomStart.SelectedIndex
             End With
-          Case GetDropDownGLineCustomEnd().Name
+          Case DropDownGLineCustomEnd.Name
             Dim i As Integer = GetCheckedList96().SelectedIndex + 1
             With _pieChart.ConnectingLines.GLine(i)
-              .EndReference = GetDropDownGLineCustomEnd().SelectedIndex
+              .EndReference = DropDownGLineCustomEnd.SelectedIndex
             End With
-          Case GetDropDownGLineEnd().Name
+          Case DropDownGLineEnd.Name
             With _pieChart.ConnectingLines.GLine(0)
-              .EndReference = GetDropDownGLineEnd().SelectedIndex
+              .EndReference = DropDownGLineEnd.SelectedIndex
             End With
-          Case GetComboBox2().Name
-            _pieChart.Legend.GLabUseActualSymSize = GetComboBox2().SelectedIndex
-          Case GetComboBox3().Name
-            _pieChart.Legend.GLabSymDisplayType = GetComboBox3().SelectedIndex
-          Case GetComboBox1().Name
-            _pieChart.Legend.VertSpacingType = GetComboBox1().SelectedIndex
+          Case ComboBox2.Name
+            _pieChart.Legend.GLabUseActualSymSize = ComboBox2.SelectedIndex
+          Case ComboBox3.Name
+            _pieChart.Legend.GLabSymDisplayType = ComboBox3.SelectedIndex
+          Case ComboBox1.Name
+            _pieChart.Legend.VertSpacingType = ComboBox1.SelectedIndex
           Case GetComboBox09().Name
             ' These combos map to axes 0, 1, 3 and 2 in that order, not in name order.
             _pieChart.Axis(0).Ref.DecimalsIn = GetComboBox09().SelectedIndex
@@ -240,31 +240,31 @@ Namespace ZENDEZO
             _pieChart.Axis(3).Ref.DecimalsIn = GetComboBox10().SelectedIndex
           Case GetComboBox22().Name
             _pieChart.Axis(2).Ref.DecimalsIn = GetComboBox22().SelectedIndex
-          Case get_ComboBox02().Name
+          Case ComboBox02.Name
             With _pieChart.Axis(2)
-              .LogBaseId = get_ComboBox02().SelectedIndex
+              .LogBaseId = ComboBox02.SelectedIndex
             End With
             ' Axis 3 always takes Axis 2's log base. Axis 2 must be set first.
             _pieChart.Axis(3).LogBaseId = _pieChart.Axis(2).LogBaseId
-          Case get_ComboBox03().Name
+          Case ComboBox03.Name
             With _pieChart.Axis(2)
-              .LogFormat = get_ComboBox03().SelectedIndex
+              .LogFormat = ComboBox03.SelectedIndex
             End With
             ' Axis 3 copies Axis 2's log format, just as Axis 1 copies Axis 0 below.
             _pieChart.Axis(3).LogFormat = _pieChart.Axis(2).LogFormat
-          Case get_ComboBox01().Name
+          Case ComboBox01.Name
             OnScaleSelectionChanged(0)
-          Case get_ComboBox05().Name
+          Case ComboBox05.Name
             With _pieChart.Axis(0)
-              .LogBaseId = get_ComboBox05().SelectedIndex
+              .LogBaseId = ComboBox05.SelectedIndex
             End With
             _pieChart.Axis(1).LogBaseId = _pieChart.Axis(0).LogBaseId
-          Case get_ComboBox06().Name
+          Case ComboBox06.Name
             With _pieChart.Axis(0)
-              .LogFormat = get_ComboBox06().SelectedIndex
+              .LogFormat = ComboBox06.SelectedIndex
             End With
             _pieChart.Axis(1).LogFormat = _pieChart.Axis(0).LogFormat
-          Case get_ComboBox04().Name
+          Case ComboBox04.Name
             OnScaleSelectionChanged(1)
         End Select
         StartBackgroundRender()
@@ -293,7 +293,7 @@ Namespace ZENDEZO
 
       ' _loadPhase is 1 only while InitializeComponent rebuilds the controls after a reset.
       _loadPhase = 1
-      InitializeComponent()
+      PopulateControls()
       _loadPhase = 0
 
       Cursor.Current = Cursors.Default
@@ -331,7 +331,7 @@ Namespace ZENDEZO
           ' from the new settings.
           _pieChart.Parse(FormatTextConverter.FromFileText(fileText))
           _loadPhase = 1
-          InitializeComponent()
+          PopulateControls()
           _loadPhase = 0
           StartBackgroundRender()
           ' The reader is closed only after parsing, the rebuild and the start of the render.

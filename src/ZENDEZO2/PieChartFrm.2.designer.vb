@@ -15,7 +15,6 @@ Partial Class PieChartFrm
     Friend WithEvents _checkMinorTicksBottom As RenlevoControls.CheckBoxNC
     Friend WithEvents _checkMinorTicksTop As RenlevoControls.CheckBoxNC
     Friend WithEvents _checkTopLabel As RenlevoControls.CheckBoxNC
-    Friend WithEvents _panelNC19 As RenlevoControls.PanelNC
     Friend WithEvents _btnLeftAxisLine As RenlevoControls.SplitButton
     Friend WithEvents _btnBottomAxisLine As RenlevoControls.SplitButton
     Friend WithEvents _btnLine2Vert As RenlevoControls.SplitButton
@@ -26,8 +25,6 @@ Partial Class PieChartFrm
     Friend WithEvents _btnLine1Hort As RenlevoControls.SplitButton
     Friend WithEvents _btnGridMinorH As RenlevoControls.SplitButton
     Friend WithEvents _btnGridMajorH As RenlevoControls.SplitButton
-    Friend WithEvents _panelNC27 As RenlevoControls.PanelNC
-    Friend WithEvents _panelNC17 As RenlevoControls.PanelNC
     Friend WithEvents _btnTopLabelShift As RenlevoControls.ButtonNC
     Friend WithEvents _btnLeftLabelShift As RenlevoControls.ButtonNC
     Friend WithEvents _btnTitleBottom2Shift As RenlevoControls.ButtonNC
@@ -37,24 +34,14 @@ Partial Class PieChartFrm
     Friend WithEvents _btnLeftRefLabShift As RenlevoControls.ButtonNC
     Friend WithEvents _btnBottomRefLabShift As RenlevoControls.ButtonNC
     Friend WithEvents _btnLegendShift As RenlevoControls.ButtonNC
-    Friend WithEvents _panel1 As RenlevoControls.PanelNC
-    Friend WithEvents _label150 As RenlevoControls.LabelNC
-    Friend WithEvents _label149 As RenlevoControls.LabelNC
-    Friend WithEvents _label14 As RenlevoControls.LabelNC
-    Friend WithEvents _headingUnderline11 As RenlevoControls.HeadingUnderline
-    Friend WithEvents _panelNC9 As RenlevoControls.PanelNC
     Friend WithEvents _btnBottomLabelShift As RenlevoControls.ButtonNC
     Friend WithEvents _comboBottomLabel As RenlevoControls.ComboBoxNC
     Friend WithEvents _btnBottomAxisLabelFont As RenlevoControls.ButtonNC
-    Friend WithEvents _panelNC11 As RenlevoControls.PanelNC
     Friend WithEvents _btnRightLabelShift As RenlevoControls.ButtonNC
     Friend WithEvents _comboRightLabel As RenlevoControls.ComboBoxNC
     Friend WithEvents _btnRightAxisLabelFont As RenlevoControls.ButtonNC
-    Friend WithEvents _panel3 As RenlevoControls.PanelNC
     Friend WithEvents _btnRightAxisLine As RenlevoControls.SplitButton
     Friend WithEvents _btnTopAxisLine As RenlevoControls.SplitButton
-    Friend WithEvents _panelNC34 As RenlevoControls.PanelNC
     Friend WithEvents _btnRightRefLabShift As RenlevoControls.ButtonNC
-    Friend WithEvents _dropDownRightDecimals As RenlevoControls.ComboBoxNC
 End Class
 End Namespace

@@ -3,10 +3,6 @@ Partial Class PieChartFrm
     Inherits System.Windows.Forms.Form
 
 #Region "Windows Form Designer generated code "
-    Friend WithEvents _checkBox4 As RenlevoControls.CheckBoxNC
-    Friend WithEvents _checkBox5 As RenlevoControls.CheckBoxNC
-    Friend WithEvents _comboBoxNC7 As RenlevoControls.ComboBoxNC
-    Friend WithEvents _button10 As RenlevoControls.ButtonNC
     Friend WithEvents _comboLegend As RenlevoControls.ComboBoxNC
     Friend WithEvents _btnLegendFont As RenlevoControls.ButtonNC
     Friend WithEvents _btnTitleTop1Font As RenlevoControls.ButtonNC
@@ -32,7 +28,6 @@ Partial Class PieChartFrm
     Friend WithEvents _checkLine1Vert As RenlevoControls.CheckBoxNC
     Friend WithEvents _checkMinorGridY As RenlevoControls.CheckBoxNC
     Friend WithEvents _checkLine2Hort As RenlevoControls.CheckBoxNC
-    Friend WithEvents _panelNC7 As RenlevoControls.PanelNC
     Friend WithEvents _btnLeftAxisLabelFont As RenlevoControls.ButtonNC
     Friend WithEvents _comboLeftLabel As RenlevoControls.ComboBoxNC
     Friend WithEvents _btnTopAxisLabelFont As RenlevoControls.ButtonNC
@@ -40,7 +35,6 @@ Partial Class PieChartFrm
     Friend WithEvents _checkBottomLabel As RenlevoControls.CheckBoxNC
     Friend WithEvents _checkRightLabel As RenlevoControls.CheckBoxNC
     Friend WithEvents _checkLeftLabel As RenlevoControls.CheckBoxNC
-    Friend WithEvents _panel50 As RenlevoControls.PanelNC
     Friend WithEvents _checkRightLine As RenlevoControls.CheckBoxNC
     Friend WithEvents _checkLeftLine As RenlevoControls.CheckBoxNC
     Friend WithEvents _btnTopMinorTick As RenlevoControls.ButtonNC
@@ -51,9 +45,7 @@ Partial Class PieChartFrm
     Friend WithEvents _btnLeftRefLabFont As RenlevoControls.ButtonNC
     Friend WithEvents _dropDownBottomDecimals As RenlevoControls.ComboBoxNC
     Friend WithEvents _btnBottomRefLabFont As RenlevoControls.ButtonNC
-    Friend WithEvents _tabPage5 As System.Windows.Forms.TabPage
     Friend WithEvents _tabPanel5 As RenlevoControls.PanelLabelTop
-    Friend WithEvents _tabPage3 As System.Windows.Forms.TabPage
     Friend WithEvents _tabPanel3 As RenlevoControls.PanelLabelTop
     Friend WithEvents _checkMajorTicksRight As RenlevoControls.CheckBoxNC
     Friend WithEvents _checkMajorTicksLeft As RenlevoControls.CheckBoxNC
