@@ -70,16 +70,16 @@ Partial Public NotInheritable Class BAPlotFrm
             Case RadioLine.Name
                 _plot.Legend.Inside = 0
                 _plot.Legend.Position = 11
-            Case GetRadioButton4.Name
+            Case RadioButton4.Name
                 _plot.Legend.Inside = 0
                 _plot.Legend.Position = 13
-            Case GetRadioButton3.Name
+            Case RadioButton3.Name
                 _plot.Legend.Inside = 0
                 _plot.Legend.Position = 14
-            Case GetRadioButton2.Name
+            Case RadioButton2.Name
                 _plot.Legend.Inside = 0
                 _plot.Legend.Position = 15
-            Case GetRadioButton1.Name
+            Case RadioButton1.Name
                 _plot.Legend.Inside = 0
                 _plot.Legend.Position = 16
 
@@ -128,28 +128,28 @@ Partial Public NotInheritable Class BAPlotFrm
 
         Select Case NameIt
 
-            Case GetComboBox4.Name 'Line Parms
+            Case ComboBox4.Name 'Line Parms
                 ' SelectedIndex is stored directly as the setting code, so the item order in each
                 ' list defines the stored values. An empty selection stores -1.
-                _plot.ConnFill.FillDirection = GetComboBox4.SelectedIndex
+                _plot.ConnFill.FillDirection = ComboBox4.SelectedIndex
 
-            Case GetComboBox82.Name '2 Var Plots - Lines Tab
-                _plot.RegFill.FillDirection = GetComboBox82.SelectedIndex
+            Case ComboBox82.Name '2 Var Plots - Lines Tab
+                _plot.RegFill.FillDirection = ComboBox82.SelectedIndex
 
-            Case GetComboBox23.Name
-                _plot.LoessFill.FillDirection = GetComboBox23.SelectedIndex
+            Case ComboBox23.Name
+                _plot.LoessFill.FillDirection = ComboBox23.SelectedIndex
 
-            Case GetComboBox10.Name
-                _plot.MedSmoothFill.FillDirection = GetComboBox10.SelectedIndex
+            Case ComboBox10.Name
+                _plot.MedSmoothFill.FillDirection = ComboBox10.SelectedIndex
 
-            Case GetComboBox62.Name
-                _plot.PolyFill.FillDirection = GetComboBox62.SelectedIndex
+            Case ComboBox62.Name
+                _plot.PolyFill.FillDirection = ComboBox62.SelectedIndex
 
-            Case GetComboBox362.Name
-                _plot.Line45FillDirection = GetComboBox362.SelectedIndex
+            Case ComboBox362.Name
+                _plot.Line45FillDirection = ComboBox362.SelectedIndex
 
-            Case GetComboBox12.Name
-                _plot.SplineFill.FillDirection = GetComboBox12.SelectedIndex
+            Case ComboBox12.Name
+                _plot.SplineFill.FillDirection = ComboBox12.SelectedIndex
 
             Case ComboBox01.Name
                 _plot.ConnLine.Option1 = ComboBox01.SelectedIndex
@@ -157,41 +157,41 @@ Partial Public NotInheritable Class BAPlotFrm
 
             Case ComboBox5.Name
                 _plot.Legend.VLabColorSource = ComboBox5.SelectedIndex
-            Case GetComboBox22.Name
-                _plot.Legend.VLabWidthSource = GetComboBox22.SelectedIndex
+            Case ComboBox22.Name
+                _plot.Legend.VLabWidthSource = ComboBox22.SelectedIndex
                 ' Width source 0 disables the panel of width controls.
                 If _plot.Legend.VLabWidthSource = 0 Then
-                    GetPanel92.Enabled = False
+                    Panel92.Enabled = False
                 Else
-                    GetPanel92.Enabled = True
+                    Panel92.Enabled = True
                 End If
 
-            Case GetComboBox1.Name
-                _plot.Legend.SLabColorSource = GetComboBox1.SelectedIndex
+            Case ComboBox1.Name
+                _plot.Legend.SLabColorSource = ComboBox1.SelectedIndex
 
-            Case GetModeComboBox.Name
-                _plot.Legend.ActiveOnlyIfMultiGroups = GetModeComboBox.SelectedIndex
+            Case ModeComboBox.Name
+                _plot.Legend.ActiveOnlyIfMultiGroups = ModeComboBox.SelectedIndex
 
-            Case GetComboBox6.Name
+            Case ComboBox6.Name
                 ' The list row is offset by one into _intArrayA to get the group number. For
                 ' example, row 2 reads _intArrayA(3). With no row selected, SelectedIndex is -1,
                 ' which reads _intArrayA(0).
                 GrpNum = _intArrayA(GetCheckedListBox1.SelectedIndex + 1)
                 With _plot.Legend.TLab(GrpNum)
-                    .ShowSymbols = GetComboBox6.SelectedIndex
+                    .ShowSymbols = ComboBox6.SelectedIndex
                 End With
 
-            Case GetComboBox7.Name
+            Case ComboBox7.Name
                 GrpId = _intArrayA(GetCheckedListBox1.SelectedIndex + 1)
                 With _plot.Legend.TLab(GrpId)
-                    .LabelOrder = GetComboBox7.SelectedIndex
+                    .LabelOrder = ComboBox7.SelectedIndex
                 End With
 
-            Case GetComboBox14.Name
-                _plot.Legend.EntryDirection = GetComboBox14.SelectedIndex
+            Case ComboBox14.Name
+                _plot.Legend.EntryDirection = ComboBox14.SelectedIndex
 
-            Case GetComboBox8.Name
-                _plot.Legend.NumColumns = GetComboBox8.SelectedIndex
+            Case ComboBox8.Name
+                _plot.Legend.NumColumns = ComboBox8.SelectedIndex
 
             Case ComboBox3.Name
                 _plot.Legend.TLabColorSource = ComboBox3.SelectedIndex
@@ -206,41 +206,41 @@ Partial Public NotInheritable Class BAPlotFrm
 
             Case ComboBox1.Name
                 _plot.Legend.GLabColorSource = ComboBox1.SelectedIndex
-            Case GetComboBox2.Name
-                _plot.Legend.GLabUseActualSymSize = GetComboBox2.SelectedIndex
-            Case GetComboBox3.Name
-                _plot.Legend.GLabSymDisplayType = GetComboBox3.SelectedIndex
+            Case ComboBox2.Name
+                _plot.Legend.GLabUseActualSymSize = ComboBox2.SelectedIndex
+            Case ComboBox3.Name
+                _plot.Legend.GLabSymDisplayType = ComboBox3.SelectedIndex
 
-            Case GetComboBox5.Name
-                _plot.Legend.SLabUseActualSymSize = GetComboBox5.SelectedIndex
+            Case ComboBox5.Name
+                _plot.Legend.SLabUseActualSymSize = ComboBox5.SelectedIndex
 
-            Case GetComboBox42.Name
-                _plot.Legend.SLabDisplayAsSquares = GetComboBox42.SelectedIndex
+            Case ComboBox42.Name
+                _plot.Legend.SLabDisplayAsSquares = ComboBox42.SelectedIndex
 
-            Case GetComboBox13.Name
-                _plot.Legend.VertSpacingType = GetComboBox13.SelectedIndex
+            Case ComboBox13.Name
+                _plot.Legend.VertSpacingType = ComboBox13.SelectedIndex
 
 
-            Case GetComboBoxNc2.Name '2 Var Plots - Axes Tab
+            Case ComboBoxNc2.Name '2 Var Plots - Axes Tab
                 ' Axes 2 and 3 always share one log base, and axes 0 and 1 share theirs.
-                _plot.Axis(2).LogBaseId = GetComboBoxNc2.SelectedIndex
+                _plot.Axis(2).LogBaseId = ComboBoxNc2.SelectedIndex
                 _plot.Axis(3).LogBaseId = _plot.Axis(2).LogBaseId
-            Case GetComboBoxNc3.Name
-                _plot.Axis(2).LogFormat = GetComboBoxNc3.SelectedIndex
+            Case ComboBoxNc3.Name
+                _plot.Axis(2).LogFormat = ComboBoxNc3.SelectedIndex
                 _plot.Axis(3).LogFormat = _plot.Axis(2).LogFormat
-            Case GetComboBoxNc1.Name
+            Case ComboBoxNc1.Name
                 UpdateAxisScales(0)
-            Case GetComboBoxSlot12.Name
-                _plot.Axis(0).LogBaseId = GetComboBoxSlot12.SelectedIndex
+            Case ComboBoxSlot12.Name
+                _plot.Axis(0).LogBaseId = ComboBoxSlot12.SelectedIndex
                 _plot.Axis(1).LogBaseId = _plot.Axis(0).LogBaseId
-            Case GetComboBoxSlot13.Name
-                _plot.Axis(0).LogFormat = GetComboBoxSlot13.SelectedIndex
+            Case ComboBoxSlot13.Name
+                _plot.Axis(0).LogFormat = ComboBoxSlot13.SelectedIndex
                 _plot.Axis(1).LogFormat = _plot.Axis(0).LogFormat
-            Case GetComboBoxSlot09.Name
+            Case ComboBoxSlot09.Name
                 UpdateAxisScales(1)
 
-            Case GetComboBox52.Name '2 Var Plots - Data Labels
-                _plot.DataLabelPosition = GetComboBox52.SelectedIndex
+            Case ComboBox52.Name '2 Var Plots - Data Labels
+                _plot.DataLabelPosition = ComboBox52.SelectedIndex
 
         End Select
 

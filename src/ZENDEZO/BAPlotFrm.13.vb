@@ -36,9 +36,9 @@ Partial Public NotInheritable Class BAPlotFrm
 			End If
 
 			If .CustomLabel = 0 Then
-				GetCheckBox15.Checked = False
+				CheckBox15.Checked = False
 			Else
-				GetCheckBox15.Checked = True
+				CheckBox15.Checked = True
 			End If
 
 			If .CustomLayout = 0 Then
@@ -48,32 +48,32 @@ Partial Public NotInheritable Class BAPlotFrm
 			End If
 
 			If .CustomTitle = 0 Then
-				GetCheckBox9.Checked = False
+				CheckBox9.Checked = False
 			Else
-				GetCheckBox9.Checked = True
+				CheckBox9.Checked = True
 			End If
 
 			If .CustomSize = 0 Then
-				GetCheckBox14.Checked = False
+				CheckBox14.Checked = False
 			Else
-				GetCheckBox14.Checked = True
+				CheckBox14.Checked = True
 			End If
 
 			If .NewColumn = 0 Then
-				GetCheckBox1.Checked = False
+				CheckBox1.Checked = False
 			Else
-				GetCheckBox1.Checked = True
+				CheckBox1.Checked = True
 			End If
 			If .ShowVertSpace = 0 Then
-				GetCheckBox5.Checked = False
+				checkBox5.Checked = False
 			Else
-				GetCheckBox5.Checked = True
+				checkBox5.Checked = True
 			End If
 
-			GetTextBox10.Text = .TxT.Text
-			GetTextBox15.Text = .Title.Text
+			TextBox10.Text = .TxT.Text
+			TextBox15.Text = .Title.Text
 			MarginSpinBox.Value = .SymbolSize
-			GetSpinBox1.Value = .VerticalSpace
+			SpinBox1.Value = .VerticalSpace
 		End With
 	End Sub
 
@@ -94,12 +94,12 @@ Partial Public NotInheritable Class BAPlotFrm
 				GetPanel33.Enabled = True
 			End If
 
-			GetTextBox4.Text = .X1
-			GetTextBox23.Text = .X2
-			GetTextBox3.Text = .Y1
-			GetTextBox13.Text = .Y2
+			TextBox4.Text = .X1
+			TextBox23.Text = .X2
+			TextBox3.Text = .Y1
+			TextBox13.Text = .Y2
 
-			Call PlotRenderer3.DrawLinePreview(0, GetSplitButton12, .Line)
+			Call PlotRenderer3.DrawLinePreview(0, SplitButton12, .Line)
 		End With
 	End Sub
 
@@ -115,11 +115,11 @@ Partial Public NotInheritable Class BAPlotFrm
 				End If
 				GetTextBox5.Text = .Text
 				' Each position value is taken from the slot of the comment's current LayType.
-				GetTextBox7.Text = .LocationV(.LayType)
-				GetTextBox6.Text = .LocationH(.LayType)
-				GetSpinBox22.Value = .Rotation(.LayType)
-				GetSpinBox33.Value = .ShiftV(.LayType)
-				GetSpinBox4.Value = .ShiftH(.LayType)
+				TextBox7.Text = .LocationV(.LayType)
+				TextBox6.Text = .LocationH(.LayType)
+				SpinBox22.Value = .Rotation(.LayType)
+				SpinBox33.Value = .ShiftV(.LayType)
+				SpinBox4.Value = .ShiftH(.LayType)
 				StartBackgroundRender()
 			End With
 		End If
@@ -187,9 +187,9 @@ Partial Public NotInheritable Class BAPlotFrm
 				End If
 
 				If .ShowByGroups = 0 Then
-					GetCheckBox7.Checked = False
+					CheckBox7.Checked = False
 				Else
-					GetCheckBox7.Checked = True
+					CheckBox7.Checked = True
 				End If
 
 				If .CustomFont = 0 Then
@@ -205,9 +205,9 @@ Partial Public NotInheritable Class BAPlotFrm
 				End If
 
 				If .CustomTitle = 0 Then
-					GetCheckBox102.Checked = False
+					CheckBox102.Checked = False
 				Else
-					GetCheckBox102.Checked = True
+					CheckBox102.Checked = True
 				End If
 
 				If .CustomWidth = 0 Then
@@ -222,24 +222,24 @@ Partial Public NotInheritable Class BAPlotFrm
 					CheckBox62.Checked = True
 				End If
 
-				GetComboBox6.SelectedIndex = .ShowSymbols
-				GetComboBox7.SelectedIndex = .LabelOrder
-				GetTextBox14.Text = .CombiningText
+				ComboBox6.SelectedIndex = .ShowSymbols
+				ComboBox7.SelectedIndex = .LabelOrder
+				TextBox14.Text = .CombiningText
 				If .NewColumn = 0 Then
-					GetCheckBox45.Checked = False
+					CheckBox45.Checked = False
 				Else
-					GetCheckBox45.Checked = True
+					CheckBox45.Checked = True
 				End If
 				If .ShowVertSpace = 0 Then
-					GetCheckBox6.Checked = False
+					CheckBox6.Checked = False
 				Else
-					GetCheckBox6.Checked = True
+					CheckBox6.Checked = True
 				End If
-				GetTextBox22.Text = .Title.Text
+				TextBox22.Text = .Title.Text
 				ComboBox4.Text = .TxT.Text
 				SpinBox2.Value = .Width
 				SpinBox3.Value = .Length
-				GetSpinBox23.Value = .VerticalSpace
+				SpinBox23.Value = .VerticalSpace
 				StartBackgroundRender()
 			End With
 		End If
@@ -265,51 +265,51 @@ Partial Public NotInheritable Class BAPlotFrm
 				End If
 
 				If .CustomFont = 0 Then
-					GetCheckBox410.Checked = False
+					CheckBox410.Checked = False
 				Else
-					GetCheckBox410.Checked = True
+					CheckBox410.Checked = True
 				End If
 
 				If .CustomLayout = 0 Then
-					GetCheckBox37.Checked = False
+					CheckBox37.Checked = False
 				Else
-					GetCheckBox37.Checked = True
+					CheckBox37.Checked = True
 				End If
 
 				If .CustomTitle = 0 Then
-					GetCheckBox11.Checked = False
+					CheckBox11.Checked = False
 				Else
-					GetCheckBox11.Checked = True
+					CheckBox11.Checked = True
 				End If
 
 				If .CustomWidth = 0 Then
-					GetCheckBox22.Checked = False
+					CheckBox22.Checked = False
 				Else
-					GetCheckBox22.Checked = True
+					CheckBox22.Checked = True
 				End If
 
 				If .CustomLength = 0 Then
-					GetCheckBox12.Checked = False
+					CheckBox12.Checked = False
 				Else
-					GetCheckBox12.Checked = True
+					CheckBox12.Checked = True
 				End If
 
 				If .NewColumn = 0 Then
-					GetCheckBox2.Checked = False
+					checkBox2.Checked = False
 				Else
-					GetCheckBox2.Checked = True
+					checkBox2.Checked = True
 				End If
 				If .ShowVertSpace = 0 Then
-					GetCheckBox72.Checked = False
+					CheckBox72.Checked = False
 				Else
-					GetCheckBox72.Checked = True
+					CheckBox72.Checked = True
 				End If
 
-				GetTextBox12.Text = .TxT.Text
-				GetTextBox32.Text = .Title.Text
-				GetSpinBox2.Value = .Width
-				GetSpinBox15.Value = .Length
-				GetSpinBox34.Value = .VerticalSpace
+				TextBox12.Text = .TxT.Text
+				TextBox32.Text = .Title.Text
+				SpinBox2.Value = .Width
+				SpinBox15.Value = .Length
+				SpinBox34.Value = .VerticalSpace
 			End With
 		End If
 	End Sub
@@ -335,30 +335,30 @@ Partial Public NotInheritable Class BAPlotFrm
 				End If
 
 				If .CustomFont = 0 Then
-					GetCheckBox63.Checked = False
+					CheckBox63.Checked = False
 				Else
-					GetCheckBox63.Checked = True
+					CheckBox63.Checked = True
 				End If
 
 				If .CustomLayout = 0 Then
-					GetCheckBox55.Checked = False
+					CheckBox55.Checked = False
 				Else
-					GetCheckBox55.Checked = True
+					CheckBox55.Checked = True
 				End If
 
 				If .CustomTitle = 0 Then
-					GetCheckBox13.Checked = False
+					CheckBox13.Checked = False
 				Else
-					GetCheckBox13.Checked = True
+					CheckBox13.Checked = True
 				End If
 				If .CustomSize = 0 Then
-					GetCheckBox54.Checked = False
+					CheckBox54.Checked = False
 				Else
-					GetCheckBox54.Checked = True
+					CheckBox54.Checked = True
 				End If
 
-				GetTextBox2.Text = .TxT.Text
-				GetTextBox1.Text = .Title.Text
+				TextBox2.Text = .TxT.Text
+				TextBox1.Text = .Title.Text
 				If .SymbolSize > 0 Then
 					GetSpinBox11.Value = .SymbolSize
 				Else
@@ -369,16 +369,16 @@ Partial Public NotInheritable Class BAPlotFrm
 				End If
 
 				If .NewColumn = 0 Then
-					GetCheckBox34.Checked = False
+					CheckBox34.Checked = False
 				Else
-					GetCheckBox34.Checked = True
+					CheckBox34.Checked = True
 				End If
 				If .ShowVertSpace = 0 Then
-					GetCheckBox8.Checked = False
+					CheckBox8.Checked = False
 				Else
-					GetCheckBox8.Checked = True
+					CheckBox8.Checked = True
 				End If
-				GetSpinBox43.Value = .VerticalSpace
+				SpinBox43.Value = .VerticalSpace
 				' Skipped while _isLoading, so that filling the controls does not trigger a legend
 				' symbol sync.
 				If Not _isLoading Then
@@ -400,9 +400,9 @@ Partial Public NotInheritable Class BAPlotFrm
 				GetPanel62.Enabled = True
 			End If
 
-			GetTextBox9.Text = .LocationX
+			TextBox9.Text = .LocationX
 			TextBoxLocationY.Text = .LocationY
-			Call PlotFormFactory.DrawSymbolImage(3, _plot.ExtraSymbols.Group(k), GetSplitButton22.Image)
+			Call PlotFormFactory.DrawSymbolImage(3, _plot.ExtraSymbols.Group(k), SplitButton22.Image)
 		End With
 	End Sub
 
@@ -416,7 +416,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		' order fails the casts.
 		plpIO = CType(CType(e.Argument(0), PlotPresets.BAPlotType).Clone(), PlotPresets.BAPlotType)
 		plpIN = CType(CType(e.Argument(1), PlotPresets.BAPlotInType).Clone(), PlotPresets.BAPlotInType)
-		Call PlotLayout.Render(plpIN, plpIO, GetBackgroundWorker94)
+		Call PlotLayout.Render(plpIN, plpIO, BackgroundWorker94)
 	End Sub
 
 	Private Sub RunPlotCompleted(ByVal d As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
@@ -425,7 +425,7 @@ Partial Public NotInheritable Class BAPlotFrm
 				If Me.WindowState <> FormWindowState.Minimized Then
 					' The image is loaded only for a render that was not cancelled, on an
 					' initialized form that is not minimized.
-					Call ChartHelpers.LoadImageFile(_plotInType.SPL.MetaFileName, GetPictureBox78)
+					Call ChartHelpers.LoadImageFile(_plotInType.SPL.MetaFileName, PictureBox78)
 				End If
 			End If
 			' Counts only renders that were not cancelled.

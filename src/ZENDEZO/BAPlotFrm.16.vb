@@ -104,27 +104,27 @@ Partial Class BAPlotFrm
         End Select
 
         If _plotIndexA = 0 Then
-            GetButtonNc3().Enabled = False
+            ButtonNC3.Enabled = False
         Else
-            GetButtonNc3().Enabled = True
+            ButtonNC3.Enabled = True
         End If
 
         If _lowerMajorActive = 0 Then
-            GetButtonNc4().Enabled = False
+            ButtonNC4.Enabled = False
         Else
-            GetButtonNc4().Enabled = True
+            ButtonNC4.Enabled = True
         End If
 
         If _plotIndexC = 0 Then
-            GetButtonNc7().Enabled = False
+            buttonNc7.Enabled = False
         Else
-            GetButtonNc7().Enabled = True
+            buttonNc7.Enabled = True
         End If
 
         If _lowerMinorActive = 0 Then
-            GetButtonSlot19().Enabled = False
+            ButtonSlot19.Enabled = False
         Else
-            GetButtonSlot19().Enabled = True
+            ButtonSlot19.Enabled = True
         End If
 
     End Sub

@@ -34,10 +34,10 @@ Partial Public NotInheritable Class BAPlotFrm
 			AddHandler RadioBubble.CheckedChanged, New System.EventHandler(AddressOf OnLegendPositionChecked)
 			AddHandler RadioStep.CheckedChanged, New System.EventHandler(AddressOf OnLegendPositionChecked)
 			AddHandler RadioPie.CheckedChanged, New System.EventHandler(AddressOf OnLegendPositionChecked)
-			AddHandler GetRadioButton4().CheckedChanged, New System.EventHandler(AddressOf OnLegendPositionChecked)
-			AddHandler GetRadioButton3().CheckedChanged, New System.EventHandler(AddressOf OnLegendPositionChecked)
-			AddHandler GetRadioButton2().CheckedChanged, New System.EventHandler(AddressOf OnLegendPositionChecked)
-			AddHandler GetRadioButton1().CheckedChanged, New System.EventHandler(AddressOf OnLegendPositionChecked)
+			AddHandler RadioButton4.CheckedChanged, New System.EventHandler(AddressOf OnLegendPositionChecked)
+			AddHandler RadioButton3.CheckedChanged, New System.EventHandler(AddressOf OnLegendPositionChecked)
+			AddHandler RadioButton2.CheckedChanged, New System.EventHandler(AddressOf OnLegendPositionChecked)
+			AddHandler RadioButton1.CheckedChanged, New System.EventHandler(AddressOf OnLegendPositionChecked)
 		End If
 
 		' A Position with no button listed for its Inside value leaves every button as it was.
@@ -70,13 +70,13 @@ Partial Public NotInheritable Class BAPlotFrm
 					Case 11
 						RadioLine.Checked = True
 					Case 13
-						GetRadioButton4().Checked = True
+						RadioButton4.Checked = True
 					Case 14
-						GetRadioButton3().Checked = True
+						RadioButton3.Checked = True
 					Case 15
-						GetRadioButton2().Checked = True
+						RadioButton2.Checked = True
 					Case 16
-						GetRadioButton1().Checked = True
+						RadioButton1.Checked = True
 				End Select
 			Case 1 ' Inside Plot frames
 				Select Case _plot.Legend.Position
@@ -156,32 +156,32 @@ Partial Public NotInheritable Class BAPlotFrm
 	Private Sub UpdateAxisScales(ByVal Ind As Integer)
 		Select Case Ind
 			Case 0
-				_plot.Axis(3).Scale = GetComboBoxNc1().SelectedIndex + 1
-				_plot.Axis(2).Scale = GetComboBoxNc1().SelectedIndex + 1
+				_plot.Axis(3).Scale = ComboBoxNc1.SelectedIndex + 1
+				_plot.Axis(2).Scale = ComboBoxNc1.SelectedIndex + 1
 				' For scale 1, the panel is disabled and the buttons are enabled; scale 2 reverses
 				' this. Any other scale leaves these controls unchanged.
 				Select Case _plot.Axis(2).Scale
 					Case 1
-						GetPanelNc6().Enabled = False
-						GetSaveButton().Enabled = True
-						GetLoadButton().Enabled = True
+						PanelNC6.Enabled = False
+						SaveButton.Enabled = True
+						LoadButton.Enabled = True
 					Case 2
-						GetPanelNc6().Enabled = True
-						GetSaveButton().Enabled = False
-						GetLoadButton().Enabled = False
+						PanelNC6.Enabled = True
+						SaveButton.Enabled = False
+						LoadButton.Enabled = False
 				End Select
 			Case 1
-				_plot.Axis(0).Scale = GetComboBoxSlot09().SelectedIndex + 1
-				_plot.Axis(1).Scale = GetComboBoxSlot09().SelectedIndex + 1
+				_plot.Axis(0).Scale = ComboBoxSlot09.SelectedIndex + 1
+				_plot.Axis(1).Scale = ComboBoxSlot09.SelectedIndex + 1
 				Select Case _plot.Axis(1).Scale
 					Case 1
-						GetPanelSlot10().Enabled = False
-						GetExportButton2().Enabled = True
-						GetImportButton().Enabled = True
+						PanelSlot10.Enabled = False
+						ExportButton2.Enabled = True
+						ImportButton.Enabled = True
 					Case 2
-						GetPanelSlot10().Enabled = True
-						GetExportButton2().Enabled = False
-						GetImportButton().Enabled = False
+						PanelSlot10.Enabled = True
+						ExportButton2.Enabled = False
+						ImportButton.Enabled = False
 				End Select
 		End Select
 		' This runs for every Ind, including values that change no axis.
@@ -256,7 +256,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		List_label(57) = StringTable.ReadString(63575)
 		List_label(58) = StringTable.ReadString(63606)
 
-		GetListBoxSlot36().Items.Clear()
+		ListBoxSlot36.Items.Clear()
 
 		' A shorter stored order keeps its entries, and the missing indices are appended in their
 		' natural order. For example, an upper bound of 55 gets 56, 57 and 58 added at the end.
@@ -269,15 +269,15 @@ Partial Public NotInheritable Class BAPlotFrm
 		End If
 
 		For j = 0 To _plot.NumPaintListBoxOrder
-			k = GetListBoxSlot36().Items.Add(List_label(_plot.PaintListBoxOrder(j)))
+			k = ListBoxSlot36.Items.Add(List_label(_plot.PaintListBoxOrder(j)))
 		Next j
 		' Index must be -1 or 0 to 58, otherwise the list box throws.
-		GetListBoxSlot36().SelectedIndex = Index
+		ListBoxSlot36.SelectedIndex = Index
 	End Sub
 
 	Private Sub FillLegendEntryList(ByVal Index As Integer)
 		Dim i, j As Integer
-		GetListBoxSlot29().Items.Clear()
+		ListBoxSlot29.Items.Clear()
 		' Only labels 0 to 3 are filled in, so NumEntryOrder must be at least 3, and every
 		' EntryOrder value must be between 0 and 3.
 		Dim Legend_Entry(_plot.Legend.NumEntryOrder) As String
@@ -287,27 +287,27 @@ Partial Public NotInheritable Class BAPlotFrm
 		Legend_Entry(3) = StringTable.ReadString(26815)
 
 		For j = 0 To _plot.Legend.NumEntryOrder
-			i = GetListBoxSlot29().Items.Add(Legend_Entry(_plot.Legend.EntryOrder(j)))
+			i = ListBoxSlot29.Items.Add(Legend_Entry(_plot.Legend.EntryOrder(j)))
 		Next j
-		GetListBoxSlot29().SelectedIndex = Index
+		ListBoxSlot29.SelectedIndex = Index
 	End Sub
 
 	Private Sub FillBorderHortList(ByVal Index As Integer)
 		Dim i, k As Integer
-		GetListBoxNc1().Items.Clear()
+		ListBoxNc1.Items.Clear()
 		' Both border orders hold exactly four entries, and each one indexes _plotLabels.
 		For k = 0 To 3
-			i = GetListBoxNc1().Items.Add(_plotLabels(_plot.BorderOrderHort(k)))
+			i = ListBoxNc1.Items.Add(_plotLabels(_plot.BorderOrderHort(k)))
 		Next k
-		GetListBoxNc1().SelectedIndex = Index
+		ListBoxNc1.SelectedIndex = Index
 	End Sub
 	Private Sub FillBorderVertList(ByVal Index As Integer)
 		Dim i, k As Integer
-		GetListBox1().Items.Clear()
+		ListBox1.Items.Clear()
 		For k = 0 To 3
-			i = GetListBox1().Items.Add(_plotLabels(_plot.BorderOrderVert(k)))
+			i = ListBox1.Items.Add(_plotLabels(_plot.BorderOrderVert(k)))
 		Next k
-		GetListBox1().SelectedIndex = Index
+		ListBox1.SelectedIndex = Index
 	End Sub
 
 End Class

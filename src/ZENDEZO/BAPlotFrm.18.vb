@@ -33,7 +33,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		NumL = 0
 
 		   'FIRST
-		get_Panel16().Enabled = False
+		Panel16.Enabled = False
 
 		GetPanel72().Enabled = False
 
@@ -390,7 +390,7 @@ Partial Public NotInheritable Class BAPlotFrm
 
 			' The argument order is _plot, then _plotInType. The worker's handler has to unpack
 			' them in that order.
-			GetBackgroundWorker94().RunWorkerAsync(New Object() {_plot, _plotInType})
+			BackgroundWorker94.RunWorkerAsync(New Object() {_plot, _plotInType})
 
 		Else
 
@@ -481,9 +481,9 @@ Partial Public NotInheritable Class BAPlotFrm
 		Dim TPs As System.Windows.Forms.TabPage
 		Dim CTA, CT As System.Windows.Forms.Control
 
-		For Each TPs In GetMainTabControl().TabPages
+		For Each TPs In MainTabControl.TabPages
 			For Each CTA In TPs.Controls
-				GetFooterBorderPanel().Controls.Add(CTA)
+				FooterBorderPanel.Controls.Add(CTA)
 			Next
 		Next
 
@@ -498,7 +498,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		Next
 
 		' A synthetic left click on the reset button selects the starting page.
-		SelectButton(GetResetButton(), (New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+		SelectButton(ResetButton, (New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
 
 	End Sub
 

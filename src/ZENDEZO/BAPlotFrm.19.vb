@@ -60,7 +60,7 @@ Partial Public Class BAPlotFrm
             End If
         Next
 
-        For Each page As TabPage In GetMainTabControl().TabPages
+        For Each page As TabPage In MainTabControl.TabPages
             For Each ctl As Control In page.Controls
                 If TypeOf ctl Is PanelLabelTop Then
                     Dim labelIndex As Integer = SeriesModule.ParseIntegerField(ctl.Name)
@@ -87,7 +87,7 @@ Partial Public Class BAPlotFrm
 
                 ' Only the first panel whose name number matches is enabled and raised, because
                 ' the loop exits there. A second pass then disables the rest.
-                For Each ctl As Control In GetFooterBorderPanel().Controls
+                For Each ctl As Control In FooterBorderPanel.Controls
                     Dim ctlIndex As Integer = SeriesModule.ParseIntegerField(ctl.Name)
                     If selectedIndex = ctlIndex Then
                         ctl.Enabled = True
@@ -96,7 +96,7 @@ Partial Public Class BAPlotFrm
                     End If
                 Next
 
-                For Each ctl As Control In GetFooterBorderPanel().Controls
+                For Each ctl As Control In FooterBorderPanel.Controls
                     Dim ctlIndex As Integer = SeriesModule.ParseIntegerField(ctl.Name)
                     If selectedIndex <> ctlIndex Then
                         ctl.Enabled = False
@@ -117,7 +117,7 @@ Partial Public Class BAPlotFrm
                                 ' Up takes the first visible ButtonOrange whose bottom lies within
                                 ' one heading-line height above the current button. If none is in
                                 ' that band, the selection stays put.
-                                If ctl.Bottom <= _orangeButton.Top And ctl.Bottom >= _orangeButton.Top - GetFifthHeadingLine().Height Then
+                                If ctl.Bottom <= _orangeButton.Top And ctl.Bottom >= _orangeButton.Top - FifthHeadingLine.Height Then
                                     SelectButton(ctl, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
                                     ctl.Focus()
                                     Exit For
@@ -127,7 +127,7 @@ Partial Public Class BAPlotFrm
                     Case Keys.Down
                         For Each ctl As Control In GetTitlePanel().Controls
                             If ctl IsNot _orangeButton And ctl.Visible AndAlso TypeOf ctl Is ButtonOrange Then
-                                If ctl.Top >= _orangeButton.Bottom And ctl.Top <= _orangeButton.Bottom + GetFifthHeadingLine().Height Then
+                                If ctl.Top >= _orangeButton.Bottom And ctl.Top <= _orangeButton.Bottom + FifthHeadingLine.Height Then
                                     SelectButton(ctl, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
                                     ctl.Focus()
                                     Exit For
@@ -140,7 +140,7 @@ Partial Public Class BAPlotFrm
                 handled = True
             End If
         ElseIf keyData = Keys.Tab And GetButton86().Focused AndAlso GlobalSettings.PlotWidth = 0 Then
-            GetCancelButton2().Focus()
+            CancelButton2.Focus()
             handled = True
         End If
         If Not handled Then
@@ -152,13 +152,13 @@ Partial Public Class BAPlotFrm
     Private Sub OnSelectAllClick(ByVal sender As Object, ByVal e As EventArgs)
         Dim toggleButton As Button = GetButton86()
         ChartHelpers.ApplyToggleButtonStyle(True, toggleButton)
-        SetButton87(CType(toggleButton, ButtonNC))
+        Button87 = CType(toggleButton, ButtonNC)
     End Sub
 
     Private Sub OnClearAllClick(ByVal sender As Object, ByVal e As EventArgs)
         Dim toggleButton As Button = GetButton86()
         ChartHelpers.ApplyToggleButtonStyle(False, toggleButton)
-        SetButton87(CType(toggleButton, ButtonNC))
+        Button87 = CType(toggleButton, ButtonNC)
     End Sub
 
     Private Sub OnApplyClick(ByVal sender As Object, ByVal e As MouseEventArgs)
@@ -166,15 +166,15 @@ Partial Public Class BAPlotFrm
             ' The panel collapses when PlotWidth is 0.
             Dim collapse As Boolean = GlobalSettings.PlotWidth = 0
             Dim toggleButton As Button = GetButton86()
-            Dim curvedPanel As Panel = GetPanelCurved84()
-            Dim plainPanel As Panel = GetPanel88()
+            Dim curvedPanel As Panel = PanelCurved84
+            Dim plainPanel As Panel = Panel88
             Dim splitter As SplitContainer = GetSplitContainer72()
             ChartHelpers.TogglePanelCollapse(collapse, toggleButton, curvedPanel, plainPanel, splitter)
             ' The setters store back the controls the helper just changed.
-            SetSplitContainer73(splitter)
-            SetPanel89(CType(plainPanel, PanelNC))
-            SetPanelCurved85(CType(curvedPanel, PanelCurvedNC))
-            SetButton87(CType(toggleButton, ButtonNC))
+            SplitContainer73 = splitter
+            Panel89 = CType(plainPanel, PanelNC)
+            PanelCurved85 = CType(curvedPanel, PanelCurvedNC)
+            Button87 = CType(toggleButton, ButtonNC)
         End If
     End Sub
 
@@ -199,17 +199,17 @@ Partial Public Class BAPlotFrm
     End Sub
 
     Private Sub OnDefaultButtonClick(ByVal sender As Object, ByVal e As EventArgs)
-        GetPrimaryButton().PerformClick()
+        PrimaryButton.PerformClick()
     End Sub
 
     Private Sub OnOptionCheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
         ' Changes are ignored until _initialized is set, so setting up the checkbox does not
         ' change the picture.
         If _initialized Then
-            Dim showPicture As Boolean = GetCheckBox82().Checked
-            Dim picture As PictureBox = GetPictureBox78()
+            Dim showPicture As Boolean = CheckBox82.Checked
+            Dim picture As PictureBox = PictureBox78
             ChartHelpers.ApplyPictureDisplayMode(showPicture, picture, 0)
-            SetPictureBox79(CType(picture, PictureBoxNC))
+            PictureBox79 = CType(picture, PictureBoxNC)
         End If
     End Sub
 

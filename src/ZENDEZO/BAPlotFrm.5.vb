@@ -57,11 +57,11 @@ Partial Public NotInheritable Class BAPlotFrm
 
         Cursor.Current = Cursors.WaitCursor
 
-        GetCheckBox82.Checked = GlobalSettings.ShowLegend
-        ChartHelpers.ApplyPictureDisplayMode(GlobalSettings.ShowLegend, GetPictureBox78, 0)
-        CurveFitting.AddVideoMenuItems(GetOptionsPanel, GetOrangeButton, GetMenuItem68)
+        CheckBox82.Checked = GlobalSettings.ShowLegend
+        ChartHelpers.ApplyPictureDisplayMode(GlobalSettings.ShowLegend, PictureBox78, 0)
+        CurveFitting.AddVideoMenuItems(OptionsPanel, OrangeButton, MenuItem68)
 
-        GetButton66.Visible = (GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test)
+        Button66.Visible = (GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test)
 
         If _plotInType.SPL.ShowNoInt = 0 Then CheckBox06.Visible = False
 
@@ -75,7 +75,7 @@ Partial Public NotInheritable Class BAPlotFrm
 
         If _plotInType.SPL.GraphicsInitType = 1 Then
             CurveFitting.UniqueNameCounter += 1
-            With GetCheckBox74
+            With CheckBox74
                 .Visible = GlobalSettings.IsSelectionActive
                 .Checked = GlobalSettings.IsPrinting
                 .Text = GlobalSettings.LocalizedTextTwo
@@ -99,11 +99,11 @@ Partial Public NotInheritable Class BAPlotFrm
             _plot.LoadFromString(_plotInType.InString)
             PlotPresets.BuildPlotInput(_plot.Ex, _plotInType)
 
-            get_ButtonSlot31.Visible = True
+            ButtonSlot31.Visible = True
             GetButton86.Text = "Click to discontinue the Input columns"
 
         ElseIf _plotInType.SPL.GraphicsInitType = 2 Then
-            With GetCheckBox74
+            With CheckBox74
                 .Visible = True
                 .Checked = False
                 .Text = GlobalSettings.LocalizedTextOne
@@ -122,7 +122,7 @@ Partial Public NotInheritable Class BAPlotFrm
 
             _plot.LoadFromString(_plotInType.InString)
 
-            get_ButtonSlot31.Visible = False
+            ButtonSlot31.Visible = False
             GetButton86.Text = "Column Assignment Done"
         Else
             ' In this branch defaults are applied every time, and no stored string is loaded.
@@ -131,14 +131,14 @@ Partial Public NotInheritable Class BAPlotFrm
             SetDefaultSubtypeText()
             PlotPresets.BuildPlotInput(_plot.Ex, _plotInType)
 
-            get_ButtonSlot31.Visible = True
+            ButtonSlot31.Visible = True
             GetButton86.Text = "Click to discontinue the Input columns"
         End If
         AxisHelper.SetAxisLabels(_plot.Axis, _plotInType.SPL.Labels)
 
         ' This follows the slot button, so it must come after the branch that sets that button's
         ' visibility.
-        GetThirdHeadingLine.Visible = get_ButtonSlot31.Visible
+        ThirdHeadingLine.Visible = ButtonSlot31.Visible
 
         _statusText = "BAPlot"
 
@@ -149,9 +149,9 @@ Partial Public NotInheritable Class BAPlotFrm
 
         ' Images are shrunk to 0.7 before InitializeControls runs.
         btnLimitsFillFmt.Image = ImageFactory.ScaleImage(btnLimitsFillFmt.Image, 0.7, False)
-        GetButton96.Image = ImageFactory.ScaleImage(GetButton96.Image, 0.7, False)
-        GetButton94.Image = ImageFactory.ScaleImage(GetButton94.Image, 0.7, False)
-        GetButton98.Image = ImageFactory.ScaleImage(GetButton98.Image, 0.7, False)
+        Button96.Image = ImageFactory.ScaleImage(Button96.Image, 0.7, False)
+        Button94.Image = ImageFactory.ScaleImage(Button94.Image, 0.7, False)
+        Button98.Image = ImageFactory.ScaleImage(Button98.Image, 0.7, False)
         InitializeControls()
 
         BackColor = GlobalSettings.DefaultBorder.FormBackground
@@ -163,10 +163,10 @@ Partial Public NotInheritable Class BAPlotFrm
             _defaultSplitterDistance = ImageFactory.ScaleFactor(605)
             _savedSplitterDistance = _defaultSplitterDistance
             GetMainSplitContainer.SplitterDistance = _defaultSplitterDistance
-            GetSideSplitContainer.SplitterDistance = ImageFactory.ScaleFactor(117)
+            SideSplitContainer.SplitterDistance = ImageFactory.ScaleFactor(117)
 
             GetMainSplitContainer.IsSplitterFixed = False
-            GetSideSplitContainer.IsSplitterFixed = True
+            SideSplitContainer.IsSplitterFixed = True
 
             GetSplitContainer72.IsSplitterFixed = False
             GetSplitContainer72.Panel1MinSize = GlobalSettings.DefaultUpdateCheckDays
@@ -175,9 +175,9 @@ Partial Public NotInheritable Class BAPlotFrm
             ' On scaled displays the shape is rescaled, and child controls are shifted down by the
             ' combo height plus 2.
             If GlobalSettings.CurrentUserInfo.IsScaled Then
-                GetRectangleShape76.Location = New Point(ImageFactory.ScaleFactor(GetRectangleShape76.Left), ImageFactory.Get(GetRectangleShape76.Top) + 1)
-                GetRectangleShape76.Size = New Size(ImageFactory.ScaleFactor(GetRectangleShape76.Width), ImageFactory.Get(GetRectangleShape76.Height))
-                ImageFactory.OffsetChildControls(Me, get_ComboBoxNC9.Height + 2)
+                RectangleShape76.Location = New Point(ImageFactory.ScaleFactor(RectangleShape76.Left), ImageFactory.Get(RectangleShape76.Top) + 1)
+                RectangleShape76.Size = New Size(ImageFactory.ScaleFactor(RectangleShape76.Width), ImageFactory.Get(RectangleShape76.Height))
+                ImageFactory.OffsetChildControls(Me, ComboBoxNC9.Height + 2)
             End If
         End If
 
@@ -209,7 +209,7 @@ Partial Public NotInheritable Class BAPlotFrm
         _plotEnabled = True
         ' Asks a running background render to stop. Cancellation is asynchronous, so the worker
         ' may still be running after this point.
-        If _settingD = 1 Then GetBackgroundWorker94.CancelAsync()
+        If _settingD = 1 Then BackgroundWorker94.CancelAsync()
 
         If Not PathHelper.IsEmptyName(_plotInType.SPL.MetaFileName) = Nothing Then
             'Delete Temporary Metafiles

@@ -22,7 +22,7 @@ Partial Public Class BAPlotFrm
         Dim distance As Integer = _savedSplitterDistance
         Dim splitter As System.Windows.Forms.SplitContainer = GetMainSplitContainer()
         ChartHelpers.SetSplitPanelCollapse(distance, splitter)
-        SetMainSplitContainer(splitter)
+        MainSplitContainer = splitter
 
     End Sub
 

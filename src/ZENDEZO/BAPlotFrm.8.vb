@@ -14,53 +14,53 @@ Partial Public NotInheritable Class BAPlotFrm
                 CType(d, TextBox).Modified = False
                 Dim iRef, iRef2, iGLab, iGLab2, iIndex As Int32
                 Select Case CType(d, TextBox).Name
-                    Case GetTextBox4().Name
+                    Case TextBox4.Name
                         ' List positions are zero-based and plot entries one-based, hence +1; with
                         ' no selection, -1 + 1 addresses entry 0.
-                        _plot.Line(GetCheckedListBox5().SelectedIndex + 1).X1 = GetTextBox4().Text
-                    Case GetTextBox23().Name
-                        _plot.Line(GetCheckedListBox5().SelectedIndex + 1).X2 = GetTextBox23().Text
-                    Case GetTextBox3().Name
-                        _plot.Line(GetCheckedListBox5().SelectedIndex + 1).Y1 = GetTextBox3().Text
-                    Case GetTextBox13().Name
-                        _plot.Line(GetCheckedListBox5().SelectedIndex + 1).Y2 = GetTextBox13().Text
+                        _plot.Line(GetCheckedListBox5().SelectedIndex + 1).X1 = TextBox4.Text
+                    Case TextBox23.Name
+                        _plot.Line(GetCheckedListBox5().SelectedIndex + 1).X2 = TextBox23.Text
+                    Case TextBox3.Name
+                        _plot.Line(GetCheckedListBox5().SelectedIndex + 1).Y1 = TextBox3.Text
+                    Case TextBox13.Name
+                        _plot.Line(GetCheckedListBox5().SelectedIndex + 1).Y2 = TextBox13.Text
                     Case GetTextBox5().Name
                         _plot.Labs.Comments(GetCheckedListBox7().SelectedIndex + 1).Text = GetTextBox5().Text
                         ' Keeps the list entry's caption in step with the edited comment text.
                         GetCheckedListBox7().Items(GetCheckedListBox7().SelectedIndex) = GetTextBox5().Text
-                    Case GetTextBox7().Name
+                    Case TextBox7.Name
                         ' Only the position for the comment's current layout type is changed.
-                        _plot.Labs.Comments(GetCheckedListBox7().SelectedIndex + 1).LocationV(_plot.Labs.Comments(GetCheckedListBox7().SelectedIndex + 1).LayType) = GetTextBox7().Text
-                    Case GetTextBox6().Name
-                        _plot.Labs.Comments(GetCheckedListBox7().SelectedIndex + 1).LocationH(_plot.Labs.Comments(GetCheckedListBox7().SelectedIndex + 1).LayType) = GetTextBox6().Text
-                    Case GetTextBox9().Name
+                        _plot.Labs.Comments(GetCheckedListBox7().SelectedIndex + 1).LocationV(_plot.Labs.Comments(GetCheckedListBox7().SelectedIndex + 1).LayType) = TextBox7.Text
+                    Case TextBox6.Name
+                        _plot.Labs.Comments(GetCheckedListBox7().SelectedIndex + 1).LocationH(_plot.Labs.Comments(GetCheckedListBox7().SelectedIndex + 1).LayType) = TextBox6.Text
+                    Case TextBox9.Name
                         iRef = GetCheckedListBox6().SelectedIndex + 1
-                        _plot.ExtraSymbols.Ref(iRef).LocationX = GetTextBox9().Text
-                    Case GetRefYTextBox().Name
+                        _plot.ExtraSymbols.Ref(iRef).LocationX = TextBox9.Text
+                    Case RefYTextBox.Name
                         iRef2 = GetCheckedListBox6().SelectedIndex + 1
-                        _plot.ExtraSymbols.Ref(iRef2).LocationY = GetRefYTextBox().Text
-                    Case GetTextBox10().Name
+                        _plot.ExtraSymbols.Ref(iRef2).LocationY = RefYTextBox.Text
+                    Case TextBox10.Name
                         ' The group list shows groups in GroupOrder, so the list position is
                         ' mapped to the GLab index.
                         iGLab = _plot.Legend.GroupOrder(GetCheckedListBox4().SelectedIndex + 1)
-                        _plot.Legend.GLab(iGLab).TxT.Text = GetTextBox10().Text
-                    Case GetTextBox14().Name
+                        _plot.Legend.GLab(iGLab).TxT.Text = TextBox10.Text
+                    Case TextBox14.Name
                         ' _intArrayA maps list positions to TLab entries; _intArrayB and
                         ' _intArrayC do the same for SLab and VLab.
-                        _plot.Legend.TLab(_intArrayA(GetCheckedListBox1().SelectedIndex + 1)).CombiningText = GetTextBox14().Text
-                    Case GetTextBox12().Name
-                        _plot.Legend.VLab(_intArrayC(GetCheckedListBox3().SelectedIndex + 1)).TxT.Text = GetTextBox12().Text
-                    Case GetTextBox2().Name
-                        _plot.Legend.SLab(_intArrayB(GetCheckedListBox2().SelectedIndex + 1)).TxT.Text = GetTextBox2().Text
-                    Case GetTextBox15().Name
+                        _plot.Legend.TLab(_intArrayA(GetCheckedListBox1().SelectedIndex + 1)).CombiningText = TextBox14.Text
+                    Case TextBox12.Name
+                        _plot.Legend.VLab(_intArrayC(GetCheckedListBox3().SelectedIndex + 1)).TxT.Text = TextBox12.Text
+                    Case TextBox2.Name
+                        _plot.Legend.SLab(_intArrayB(GetCheckedListBox2().SelectedIndex + 1)).TxT.Text = TextBox2.Text
+                    Case TextBox15.Name
                         iGLab2 = _plot.Legend.GroupOrder(GetCheckedListBox4().SelectedIndex + 1)
-                        _plot.Legend.GLab(iGLab2).Title.Text = GetTextBox15().Text
-                    Case GetTextBox22().Name
-                        _plot.Legend.TLab(_intArrayA(GetCheckedListBox1().SelectedIndex + 1)).Title.Text = GetTextBox22().Text
-                    Case GetTextBox32().Name
-                        _plot.Legend.VLab(_intArrayC(GetCheckedListBox3().SelectedIndex + 1)).Title.Text = GetTextBox32().Text
-                    Case GetTextBox1().Name
-                        _plot.Legend.SLab(_intArrayB(GetCheckedListBox2().SelectedIndex + 1)).Title.Text = GetTextBox1().Text
+                        _plot.Legend.GLab(iGLab2).Title.Text = TextBox15.Text
+                    Case TextBox22.Name
+                        _plot.Legend.TLab(_intArrayA(GetCheckedListBox1().SelectedIndex + 1)).Title.Text = TextBox22.Text
+                    Case TextBox32.Name
+                        _plot.Legend.VLab(_intArrayC(GetCheckedListBox3().SelectedIndex + 1)).Title.Text = TextBox32.Text
+                    Case TextBox1.Name
+                        _plot.Legend.SLab(_intArrayB(GetCheckedListBox2().SelectedIndex + 1)).Title.Text = TextBox1.Text
                     Case Else
                         ' Any other text box refills the group list for the selected group.
                         iIndex = _plot.Legend.GroupOrder(GetCheckedListBox4().SelectedIndex + 1)
