@@ -37,48 +37,48 @@ Partial Public NotInheritable Class RosePlotFrm
 
                 ' The get_SpinBoxNN getters differ from the GetSpinBoxNN getters with the same
                 ' number, and each pair sets different fields.
-                Case get_SpinBox04().Name
-                    _rosePlot.PlotData.DataWidth = get_SpinBox04().Value
-                Case get_SpinBox05().Name
-                    _rosePlot.PlotData.DataHeight = get_SpinBox05().Value
-                Case GetSpinBox48().Name
-                    _rosePlot.Legend.MarginInside(0) = GetSpinBox48().Value
-                Case GetSpinBox46().Name
-                    _rosePlot.Legend.MarginInside(1) = GetSpinBox46().Value
-                Case GetSpinBox44().Name
-                    _rosePlot.Legend.MarginInside(2) = GetSpinBox44().Value
-                Case GetSpinBox422().Name
-                    _rosePlot.Legend.MarginInside(3) = GetSpinBox422().Value
-                Case GetSpinBox40().Name
-                    _rosePlot.Legend.MarginInsideBetweenColumns = GetSpinBox40().Value
-                Case GetSpinBox106().Name
-                    _rosePlot.Legend.MarginBetweenRowSections = GetSpinBox106().Value
-                Case GetSpinBox72().Name
-                    _rosePlot.Legend.MarginInsideBetweenSymText = GetSpinBox72().Value
-                Case GetFirstSpinBox().Name
-                    _rosePlot.Legend.Margin(0) = GetFirstSpinBox().Value
-                Case GetSpinBox24().Name
-                    _rosePlot.Legend.Margin(1) = GetSpinBox24().Value
-                Case GetSpinBox30().Name
-                    _rosePlot.Legend.Margin(2) = GetSpinBox30().Value
-                Case GetSpinBox36().Name
-                    _rosePlot.Legend.Margin(3) = GetSpinBox36().Value
-                Case GetSpinBox10().Name
-                    _rosePlot.Legend.SpacingAfter = GetSpinBox10().Value
-                Case GetSpinBox14().Name
-                    _rosePlot.Legend.SpacingBefore = GetSpinBox14().Value
-                Case get_SpinBox03().Name
-                    _rosePlot.Legend.ShiftV = get_SpinBox03().Value
-                Case get_SpinBox02().Name
-                    _rosePlot.Legend.ShiftH = get_SpinBox02().Value
+                Case SpinBox04.Name
+                    _rosePlot.PlotData.DataWidth = SpinBox04.Value
+                Case SpinBox05.Name
+                    _rosePlot.PlotData.DataHeight = SpinBox05.Value
+                Case SpinBox48.Name
+                    _rosePlot.Legend.MarginInside(0) = SpinBox48.Value
+                Case SpinBox46.Name
+                    _rosePlot.Legend.MarginInside(1) = SpinBox46.Value
+                Case SpinBox44.Name
+                    _rosePlot.Legend.MarginInside(2) = SpinBox44.Value
+                Case SpinBox422.Name
+                    _rosePlot.Legend.MarginInside(3) = SpinBox422.Value
+                Case SpinBox40.Name
+                    _rosePlot.Legend.MarginInsideBetweenColumns = SpinBox40.Value
+                Case SpinBox106.Name
+                    _rosePlot.Legend.MarginBetweenRowSections = SpinBox106.Value
+                Case SpinBox72.Name
+                    _rosePlot.Legend.MarginInsideBetweenSymText = SpinBox72.Value
+                Case FirstSpinBox.Name
+                    _rosePlot.Legend.Margin(0) = FirstSpinBox.Value
+                Case SpinBox24.Name
+                    _rosePlot.Legend.Margin(1) = SpinBox24.Value
+                Case SpinBox30.Name
+                    _rosePlot.Legend.Margin(2) = SpinBox30.Value
+                Case SpinBox36.Name
+                    _rosePlot.Legend.Margin(3) = SpinBox36.Value
+                Case SpinBox10.Name
+                    _rosePlot.Legend.SpacingAfter = SpinBox10.Value
+                Case SpinBox14.Name
+                    _rosePlot.Legend.SpacingBefore = SpinBox14.Value
+                Case SpinBox03.Name
+                    _rosePlot.Legend.ShiftV = SpinBox03.Value
+                Case SpinBox02.Name
+                    _rosePlot.Legend.ShiftH = SpinBox02.Value
                 Case SpinBoxNC1().Name
                     _rosePlot.Legend.SLab(0).SymbolSize = SpinBoxNC1().Value
                 Case GetSpinBoxSlot45().Name
                     ' _indexesB maps the row + 1 to an SLab index. Entry 0 of SLab is set only by
                     ' SpinBoxNC1.
                     _rosePlot.Legend.SLab(_indexesB(CheckedListBox1().SelectedIndex + 1)).SymbolSize = GetSpinBoxSlot45().Value
-                Case GetSpinBox04().Name
-                    _rosePlot.Legend.GLab(0).SymbolSize = GetSpinBox04().Value
+                Case SpinBox04.Name
+                    _rosePlot.Legend.GLab(0).SymbolSize = SpinBox04.Value
                 Case GetThirdSpinBox().Name
                     ' GroupOrder turns the shown row into the group index, so a reordered legend
                     ' still edits the group the user picked.
@@ -93,12 +93,12 @@ Partial Public NotInheritable Class RosePlotFrm
                     _rosePlot.Legend.VLab(_indexesC(CheckedListBox2().SelectedIndex + 1)).VerticalSpace = SpinBoxNC2().Value
                 Case GetSpinBoxSlot41().Name
                     _rosePlot.Legend.SLab(_indexesB(CheckedListBox1().SelectedIndex + 1)).VerticalSpace = GetSpinBoxSlot41().Value
-                Case GetSpinBoxSlot17().Name
-                    _rosePlot.Legend.TLab(0).Width = GetSpinBoxSlot17().Value
+                Case SpinBoxSlot17.Name
+                    _rosePlot.Legend.TLab(0).Width = SpinBoxSlot17.Value
                 Case GetSpinBoxSlot03().Name
                     _rosePlot.Legend.TLab(_groupIds(GetCheckedListBox1().SelectedIndex + 1)).Width = GetSpinBoxSlot03().Value
-                Case GetSpinBoxSlot19().Name
-                    _rosePlot.Legend.TLab(0).Length = GetSpinBoxSlot19().Value
+                Case SpinBoxSlot19.Name
+                    _rosePlot.Legend.TLab(0).Length = SpinBoxSlot19.Value
                 Case GetSpinBox2().Name
                     _rosePlot.Legend.TLab(_groupIds(GetCheckedListBox1().SelectedIndex + 1)).Length = GetSpinBox2().Value
                 Case SpinBoxNC5().Name
@@ -109,35 +109,35 @@ Partial Public NotInheritable Class RosePlotFrm
                     _rosePlot.Legend.VLab(0).Length = SpinBoxNC6().Value
                 Case SpinBoxNC3().Name
                     _rosePlot.Legend.VLab(_indexesC(CheckedListBox2().SelectedIndex + 1)).Length = SpinBoxNC3().Value
-                Case GetSpinBoxNc1().Name
+                Case SpinBoxNC1.Name
                     ' Box numbers do not follow margin order: Nc4 sets 0, Nc3 sets 1, Nc1 sets 2
                     ' and Nc2 sets 3.
-                    _rosePlot.PlotData.Margin(2) = GetSpinBoxNc1().Value
-                Case GetSpinBoxNc2().Name
-                    _rosePlot.PlotData.Margin(3) = GetSpinBoxNc2().Value
-                Case GetSpinBoxNc4().Name
-                    _rosePlot.PlotData.Margin(0) = GetSpinBoxNc4().Value
-                Case GetSpinBoxNc3().Name
-                    _rosePlot.PlotData.Margin(1) = GetSpinBoxNc3().Value
-                Case GetSpinBoxNc6().Name
-                    _rosePlot.PlotData.BackgroundTransparency = GetSpinBoxNc6().Value
-                Case GetSpinBoxNc5().Name
-                    _rosePlot.PlotData.InteriorTransparency = GetSpinBoxNc5().Value
-                Case get_SpinBox01().Name
-                    _rosePlot.Legend.Transparency = get_SpinBox01().Value
+                    _rosePlot.PlotData.Margin(2) = SpinBoxNC1.Value
+                Case SpinBoxNC2.Name
+                    _rosePlot.PlotData.Margin(3) = SpinBoxNC2.Value
+                Case SpinBoxNC4.Name
+                    _rosePlot.PlotData.Margin(0) = SpinBoxNC4.Value
+                Case SpinBoxNC3.Name
+                    _rosePlot.PlotData.Margin(1) = SpinBoxNC3.Value
+                Case SpinBoxNC6.Name
+                    _rosePlot.PlotData.BackgroundTransparency = SpinBoxNC6.Value
+                Case SpinBoxNC5.Name
+                    _rosePlot.PlotData.InteriorTransparency = SpinBoxNC5.Value
+                Case SpinBox01.Name
+                    _rosePlot.Legend.Transparency = SpinBox01.Value
 
-                Case GetNumGroupsBox().Name
+                Case NumGroupsBox.Name
                     ' Only the group and per-group point counts raise this flag. Nothing here
                     ' clears it.
                     _axisRangeChanged = 1
-                    _rosePlot.Extents.NumGroups = GetNumGroupsBox().Value
-                Case GetSpinBox().Name
+                    _rosePlot.Extents.NumGroups = NumGroupsBox.Value
+                Case SpinBox.Name
                     _axisRangeChanged = 1
-                    _rosePlot.Extents.NumPointsPerGroup = GetSpinBox().Value
-                Case GetSpinBox42().Name
-                    _rosePlot.MagnitudeLabelShiftHorizontal = GetSpinBox42().Value
-                Case GetSpinBox41().Name
-                    _rosePlot.MagnitudeLabelShiftVertical = GetSpinBox41().Value
+                    _rosePlot.Extents.NumPointsPerGroup = SpinBox.Value
+                Case SpinBox42.Name
+                    _rosePlot.MagnitudeLabelShiftHorizontal = SpinBox42.Value
+                Case SpinBox41.Name
+                    _rosePlot.MagnitudeLabelShiftVertical = SpinBox41.Value
             End Select
             ' Runs after every handled change, including a sender that matched no Case.
             StartPlotWorker()

@@ -25,79 +25,79 @@ Partial Public NotInheritable Class RosePlotFrm
         End With
 
         With _rosePlot
-            If Name = GetThirteenthRadioButton().Name Then
+            If Name = ThirteenthRadioButton.Name Then
                 .Legend.Inside = 0
                 .Legend.Position = 0
-            ElseIf Name = GetTwelfthRadioButton().Name Then
+            ElseIf Name = TwelfthRadioButton.Name Then
                 .Legend.Inside = 0
                 .Legend.Position = 1
-            ElseIf Name = GetEleventhRadioButton().Name Then
+            ElseIf Name = EleventhRadioButton.Name Then
                 .Legend.Inside = 0
                 .Legend.Position = 2
-            ElseIf Name = GetTenthRadioButton().Name Then
+            ElseIf Name = TenthRadioButton.Name Then
                 .Legend.Inside = 0
                 .Legend.Position = 3
-            ElseIf Name = GetNinthRadioButton().Name Then
+            ElseIf Name = NinthRadioButton.Name Then
                 .Legend.Inside = 0
                 .Legend.Position = 4
-            ElseIf Name = GetEighthRadioButton().Name Then
+            ElseIf Name = EighthRadioButton.Name Then
                 .Legend.Inside = 0
                 .Legend.Position = 5
-            ElseIf Name = GetFourthRadioButton().Name Then
+            ElseIf Name = FourthRadioButton.Name Then
                 .Legend.Inside = 0
                 .Legend.Position = 6
-            ElseIf Name = GetThirdRadioButton().Name Then
+            ElseIf Name = ThirdRadioButton.Name Then
                 .Legend.Inside = 0
                 .Legend.Position = 7
-            ElseIf Name = GetSecondRadioButton().Name Then
+            ElseIf Name = SecondRadioButton.Name Then
                 .Legend.Inside = 0
                 .Legend.Position = 8
-            ElseIf Name = GetSeventhRadioButton().Name Then
+            ElseIf Name = SeventhRadioButton.Name Then
                 .Legend.Inside = 0
                 .Legend.Position = 9
-            ElseIf Name = GetSixthRadioButton().Name Then
+            ElseIf Name = SixthRadioButton.Name Then
                 .Legend.Inside = 0
                 .Legend.Position = 10
-            ElseIf Name = GetFifthRadioButton().Name Then
+            ElseIf Name = FifthRadioButton.Name Then
                 .Legend.Inside = 0
                 .Legend.Position = 11
-            ElseIf Name = GetRadioButton06().Name Then
+            ElseIf Name = RadioButton06.Name Then
                 .Legend.Inside = 0
                 .Legend.Position = 13
-            ElseIf Name = GetRadioButton04().Name Then
+            ElseIf Name = RadioButton04.Name Then
                 .Legend.Inside = 0
                 .Legend.Position = 14
-            ElseIf Name = GetRadioButton02().Name Then
+            ElseIf Name = RadioButton02.Name Then
                 .Legend.Inside = 0
                 .Legend.Position = 15
-            ElseIf Name = GetRadioButton01().Name Then
+            ElseIf Name = RadioButton01.Name Then
                 .Legend.Inside = 0
                 .Legend.Position = 16
-            ElseIf Name = GetFirstRadioButton().Name Then
+            ElseIf Name = FirstRadioButton.Name Then
                 .Legend.Inside = 1
                 .Legend.Position = 0
-            ElseIf Name = GetTwentyFirstRadioButton().Name Then
+            ElseIf Name = TwentyFirstRadioButton.Name Then
                 .Legend.Inside = 1
                 .Legend.Position = 1
-            ElseIf Name = GetTwentiethRadioButton().Name Then
+            ElseIf Name = TwentiethRadioButton.Name Then
                 .Legend.Inside = 1
                 .Legend.Position = 2
-            ElseIf Name = GetSixteenthRadioButton().Name Then
+            ElseIf Name = SixteenthRadioButton.Name Then
                 .Legend.Inside = 1
                 .Legend.Position = 3
-            ElseIf Name = GetFifteenthRadioButton().Name Then
+            ElseIf Name = FifteenthRadioButton.Name Then
                 .Legend.Inside = 1
                 .Legend.Position = 4
-            ElseIf Name = GetFourteenthRadioButton().Name Then
+            ElseIf Name = FourteenthRadioButton.Name Then
                 .Legend.Inside = 1
                 .Legend.Position = 5
-            ElseIf Name = GetNineteenthRadioButton().Name Then
+            ElseIf Name = NineteenthRadioButton.Name Then
                 .Legend.Inside = 1
                 .Legend.Position = 7
-            ElseIf Name = GetEighteenthRadioButton().Name Then
+            ElseIf Name = EighteenthRadioButton.Name Then
                 .Legend.Inside = 1
                 .Legend.Position = 12
-            ElseIf Name = GetSeventeenthRadioButton().Name Then
+            ElseIf Name = SeventeenthRadioButton.Name Then
                 .Legend.Inside = 1
                 .Legend.Position = 10
             End If
@@ -116,18 +116,18 @@ Partial Public NotInheritable Class RosePlotFrm
     Private Sub HandleExCustomChecked(ByVal Obj As Object, ByVal e As EventArgs)
         If _handlersActive = False Then Exit Sub
 
-        If GetLogRadio().Checked = True Then
+        If LogRadio.Checked = True Then
             With _rosePlot
                 .Extents.Custom = 0
             End With
             _axisRangeChanged = 1
-            GetToolPanel().Enabled = False
+            ToolPanel.Enabled = False
         Else
             With _rosePlot
                 .Extents.Custom = 1
             End With
             _axisRangeChanged = 1
-            GetToolPanel().Enabled = True
+            ToolPanel.Enabled = True
         End If
 
         StartPlotWorker()
@@ -148,8 +148,8 @@ Partial Public NotInheritable Class RosePlotFrm
         With CType(Obj, ComboBox)
             Name = .Name
 
-            If Name = GetPlotTypeCombo().Name Then
-                _rosePlot.Legend.VLabColorSource = GetPlotTypeCombo().SelectedIndex
+            If Name = PlotTypeCombo.Name Then
+                _rosePlot.Legend.VLabColorSource = PlotTypeCombo.SelectedIndex
             ElseIf Name = ComboBoxNC4().Name Then
                 _rosePlot.Legend.VLabWidthSource = ComboBoxNC4().SelectedIndex
 
@@ -162,8 +162,8 @@ Partial Public NotInheritable Class RosePlotFrm
 
             ElseIf Name = ComboBoxNC3().Name Then
                 _rosePlot.Legend.SLabColorSource = ComboBoxNC3().SelectedIndex
-            ElseIf Name = GetFontComboBox().Name Then
-                _rosePlot.Legend.ActiveOnlyIfMultiGroups = GetFontComboBox().SelectedIndex
+            ElseIf Name = FontComboBox.Name Then
+                _rosePlot.Legend.ActiveOnlyIfMultiGroups = FontComboBox.SelectedIndex
             ElseIf Name = GetComboBox8().Name Then
                 ' _groupIds is read one past the list row, so row 0 maps to _groupIds(1).
                 Group = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
@@ -171,14 +171,14 @@ Partial Public NotInheritable Class RosePlotFrm
             ElseIf Name = GetComboBox9().Name Then
                 Group = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
                 _rosePlot.Legend.TLab(Group).LabelOrder = GetComboBox9().SelectedIndex
-            ElseIf Name = GetComboBox80().Name Then
-                _rosePlot.Legend.EntryDirection = GetComboBox80().SelectedIndex
-            ElseIf Name = GetComboBox74().Name Then
-                _rosePlot.Legend.NumColumns = GetComboBox74().SelectedIndex
-            ElseIf Name = GetComboBoxSlot26().Name Then
-                _rosePlot.Legend.TLabColorSource = GetComboBoxSlot26().SelectedIndex
-            ElseIf Name = GetComboBoxSlot22().Name Then
-                _rosePlot.Legend.TLabWidthSource = GetComboBoxSlot22().SelectedIndex
+            ElseIf Name = ComboBox80.Name Then
+                _rosePlot.Legend.EntryDirection = ComboBox80.SelectedIndex
+            ElseIf Name = ComboBox74.Name Then
+                _rosePlot.Legend.NumColumns = ComboBox74.SelectedIndex
+            ElseIf Name = ComboBoxSlot26.Name Then
+                _rosePlot.Legend.TLabColorSource = ComboBoxSlot26.SelectedIndex
+            ElseIf Name = ComboBoxSlot22.Name Then
+                _rosePlot.Legend.TLabWidthSource = ComboBoxSlot22.SelectedIndex
 
                 If _rosePlot.Legend.TLabWidthSource = 0 Then
                     GetPanelSlot16().Enabled = False
@@ -186,30 +186,30 @@ Partial Public NotInheritable Class RosePlotFrm
                     GetPanelSlot16().Enabled = True
                 End If
 
-            ElseIf Name = GetComboBox01().Name Then
-                _rosePlot.Legend.GLabColorSource = GetComboBox01().SelectedIndex
-            ElseIf Name = GetComboBox54().Name Then
-                _rosePlot.Legend.GLabUseActualSymSize = GetComboBox54().SelectedIndex
-            ElseIf Name = GetComboBox58().Name Then
-                _rosePlot.Legend.GLabSymDisplayType = GetComboBox58().SelectedIndex
+            ElseIf Name = ComboBox01.Name Then
+                _rosePlot.Legend.GLabColorSource = ComboBox01.SelectedIndex
+            ElseIf Name = ComboBox54.Name Then
+                _rosePlot.Legend.GLabUseActualSymSize = ComboBox54.SelectedIndex
+            ElseIf Name = ComboBox58.Name Then
+                _rosePlot.Legend.GLabSymDisplayType = ComboBox58.SelectedIndex
             ElseIf Name = ComboBoxNC1().Name Then
                 _rosePlot.Legend.SLabUseActualSymSize = ComboBoxNC1().SelectedIndex
             ElseIf Name = ComboBoxNC2().Name Then
                 _rosePlot.Legend.SLabDisplayAsSquares = ComboBoxNC2().SelectedIndex
-            ElseIf Name = GetComboBox50().Name Then
-                _rosePlot.Legend.VertSpacingType = GetComboBox50().SelectedIndex
-            ElseIf Name = GetRingComboBox().Name Then
-                _rosePlot.DataType = GetRingComboBox().SelectedIndex
-            ElseIf Name = GetComboBox53().Name Then
-                _rosePlot.MagnitudeType = GetComboBox53().SelectedIndex
-            ElseIf Name = GetColorComboBox().Name Then
-                _rosePlot.Direction = GetColorComboBox().SelectedIndex
-            ElseIf Name = GetSectorComboBox().Name Then
-                _rosePlot.InteriorObjects = GetSectorComboBox().SelectedIndex
-            ElseIf Name = GetAngleComboBox().Name Then
-                _rosePlot.GroupDisplay = GetAngleComboBox().SelectedIndex
-            ElseIf Name = GetComboBox29().Name Then
-                _rosePlot.LegendSymbolColorFrom = GetComboBox29().SelectedIndex
+            ElseIf Name = ComboBox50.Name Then
+                _rosePlot.Legend.VertSpacingType = ComboBox50.SelectedIndex
+            ElseIf Name = RingComboBox.Name Then
+                _rosePlot.DataType = RingComboBox.SelectedIndex
+            ElseIf Name = ComboBox53.Name Then
+                _rosePlot.MagnitudeType = ComboBox53.SelectedIndex
+            ElseIf Name = ColorComboBox.Name Then
+                _rosePlot.Direction = ColorComboBox.SelectedIndex
+            ElseIf Name = SectorComboBox.Name Then
+                _rosePlot.InteriorObjects = SectorComboBox.SelectedIndex
+            ElseIf Name = AngleComboBox.Name Then
+                _rosePlot.GroupDisplay = AngleComboBox.SelectedIndex
+            ElseIf Name = ComboBox29.Name Then
+                _rosePlot.LegendSymbolColorFrom = ComboBox29.SelectedIndex
 
             End If
 

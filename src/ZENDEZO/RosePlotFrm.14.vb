@@ -165,7 +165,7 @@ Partial Public NotInheritable Class RosePlotFrm
         ' The metafile is deleted only when _counterQ is 0, so it is kept when the worker is told
         ' to cancel.
         If _counterQ = 1 Then 'Cancel the plot.
-            GetPlotWorker().CancelAsync()
+            PlotWorker.CancelAsync()
         End If
         ' Remove the metafile.
         If PathHelper.IsEmptyName(Input.SPL.MetaFileName) <> 0 Then
@@ -179,12 +179,12 @@ Partial Public NotInheritable Class RosePlotFrm
         Dim SC As System.Windows.Forms.SplitContainer
         SD1 = _counterN
         ' Each container is read, adjusted and stored back through its setter.
-        SC = GetMainSplitContainer()
+        SC = MainSplitContainer
         ChartHelpers.SetSplitPanelCollapse(SD1, SC)
-        SetMainSplitContainer(SC)
+        MainSplitContainer = SC
         SC = GetMainSplitContainer2()
         ChartHelpers.UpdateSplitFixedPanel(SC)
-        SetMainSplitContainer2(SC)
+        MainSplitContainer2 = SC
     End Sub
 
 End Class

@@ -152,31 +152,31 @@ Partial Public Class RosePlotFrm
         ' raises OnLegendPositionChanged.
         If _handlersActive = False Then
 
-            AddHandler GetThirteenthRadioButton().CheckedChanged, AddressOf OnLegendPositionChanged
-            AddHandler GetTwelfthRadioButton().CheckedChanged, AddressOf OnLegendPositionChanged
-            AddHandler GetEleventhRadioButton().CheckedChanged, AddressOf OnLegendPositionChanged
-            AddHandler GetFourthRadioButton().CheckedChanged, AddressOf OnLegendPositionChanged
-            AddHandler GetFirstRadioButton().CheckedChanged, AddressOf OnLegendPositionChanged
-            AddHandler GetTwentyFirstRadioButton().CheckedChanged, AddressOf OnLegendPositionChanged
-            AddHandler GetTwentiethRadioButton().CheckedChanged, AddressOf OnLegendPositionChanged
-            AddHandler GetSeventhRadioButton().CheckedChanged, AddressOf OnLegendPositionChanged
-            AddHandler GetThirdRadioButton().CheckedChanged, AddressOf OnLegendPositionChanged
-            AddHandler GetNineteenthRadioButton().CheckedChanged, AddressOf OnLegendPositionChanged
-            AddHandler GetEighteenthRadioButton().CheckedChanged, AddressOf OnLegendPositionChanged
-            AddHandler GetSeventeenthRadioButton().CheckedChanged, AddressOf OnLegendPositionChanged
-            AddHandler GetSixthRadioButton().CheckedChanged, AddressOf OnLegendPositionChanged
-            AddHandler GetSecondRadioButton().CheckedChanged, AddressOf OnLegendPositionChanged
-            AddHandler GetSixteenthRadioButton().CheckedChanged, AddressOf OnLegendPositionChanged
-            AddHandler GetFifteenthRadioButton().CheckedChanged, AddressOf OnLegendPositionChanged
-            AddHandler GetFourteenthRadioButton().CheckedChanged, AddressOf OnLegendPositionChanged
-            AddHandler GetFifthRadioButton().CheckedChanged, AddressOf OnLegendPositionChanged
-            AddHandler GetTenthRadioButton().CheckedChanged, AddressOf OnLegendPositionChanged
-            AddHandler GetNinthRadioButton().CheckedChanged, AddressOf OnLegendPositionChanged
-            AddHandler GetEighthRadioButton().CheckedChanged, AddressOf OnLegendPositionChanged
-            AddHandler GetRadioButton06().CheckedChanged, AddressOf OnLegendPositionChanged
-            AddHandler GetRadioButton04().CheckedChanged, AddressOf OnLegendPositionChanged
-            AddHandler GetRadioButton02().CheckedChanged, AddressOf OnLegendPositionChanged
-            AddHandler GetRadioButton01().CheckedChanged, AddressOf OnLegendPositionChanged
+            AddHandler ThirteenthRadioButton.CheckedChanged, AddressOf OnLegendPositionChanged
+            AddHandler TwelfthRadioButton.CheckedChanged, AddressOf OnLegendPositionChanged
+            AddHandler EleventhRadioButton.CheckedChanged, AddressOf OnLegendPositionChanged
+            AddHandler FourthRadioButton.CheckedChanged, AddressOf OnLegendPositionChanged
+            AddHandler FirstRadioButton.CheckedChanged, AddressOf OnLegendPositionChanged
+            AddHandler TwentyFirstRadioButton.CheckedChanged, AddressOf OnLegendPositionChanged
+            AddHandler TwentiethRadioButton.CheckedChanged, AddressOf OnLegendPositionChanged
+            AddHandler SeventhRadioButton.CheckedChanged, AddressOf OnLegendPositionChanged
+            AddHandler ThirdRadioButton.CheckedChanged, AddressOf OnLegendPositionChanged
+            AddHandler NineteenthRadioButton.CheckedChanged, AddressOf OnLegendPositionChanged
+            AddHandler EighteenthRadioButton.CheckedChanged, AddressOf OnLegendPositionChanged
+            AddHandler SeventeenthRadioButton.CheckedChanged, AddressOf OnLegendPositionChanged
+            AddHandler SixthRadioButton.CheckedChanged, AddressOf OnLegendPositionChanged
+            AddHandler SecondRadioButton.CheckedChanged, AddressOf OnLegendPositionChanged
+            AddHandler SixteenthRadioButton.CheckedChanged, AddressOf OnLegendPositionChanged
+            AddHandler FifteenthRadioButton.CheckedChanged, AddressOf OnLegendPositionChanged
+            AddHandler FourteenthRadioButton.CheckedChanged, AddressOf OnLegendPositionChanged
+            AddHandler FifthRadioButton.CheckedChanged, AddressOf OnLegendPositionChanged
+            AddHandler TenthRadioButton.CheckedChanged, AddressOf OnLegendPositionChanged
+            AddHandler NinthRadioButton.CheckedChanged, AddressOf OnLegendPositionChanged
+            AddHandler EighthRadioButton.CheckedChanged, AddressOf OnLegendPositionChanged
+            AddHandler RadioButton06.CheckedChanged, AddressOf OnLegendPositionChanged
+            AddHandler RadioButton04.CheckedChanged, AddressOf OnLegendPositionChanged
+            AddHandler RadioButton02.CheckedChanged, AddressOf OnLegendPositionChanged
+            AddHandler RadioButton01.CheckedChanged, AddressOf OnLegendPositionChanged
 
         End If
 
@@ -186,59 +186,59 @@ Partial Public Class RosePlotFrm
             Case 0
                 Select Case _rosePlot.Legend.Position
                     Case 0
-                        GetThirteenthRadioButton().Checked = True
+                        ThirteenthRadioButton.Checked = True
                     Case 1
-                        GetTwelfthRadioButton().Checked = True
+                        TwelfthRadioButton.Checked = True
                     Case 2
-                        GetEleventhRadioButton().Checked = True
+                        EleventhRadioButton.Checked = True
                     Case 3
-                        GetTenthRadioButton().Checked = True
+                        TenthRadioButton.Checked = True
                     Case 4
-                        GetNinthRadioButton().Checked = True
+                        NinthRadioButton.Checked = True
                     Case 5
-                        GetEighthRadioButton().Checked = True
+                        EighthRadioButton.Checked = True
                     Case 6
-                        GetFourthRadioButton().Checked = True
+                        FourthRadioButton.Checked = True
                     Case 7
-                        GetThirdRadioButton().Checked = True
+                        ThirdRadioButton.Checked = True
                     Case 8
-                        GetSecondRadioButton().Checked = True
+                        SecondRadioButton.Checked = True
                     Case 9
-                        GetSeventhRadioButton().Checked = True
+                        SeventhRadioButton.Checked = True
                     Case 10
-                        GetSixthRadioButton().Checked = True
+                        SixthRadioButton.Checked = True
                     Case 11
-                        GetFifthRadioButton().Checked = True
+                        FifthRadioButton.Checked = True
                     Case 13
-                        GetRadioButton06().Checked = True
+                        RadioButton06.Checked = True
                     Case 14
-                        GetRadioButton04().Checked = True
+                        RadioButton04.Checked = True
                     Case 15
-                        GetRadioButton02().Checked = True
+                        RadioButton02.Checked = True
                     Case 16
-                        GetRadioButton01().Checked = True
+                        RadioButton01.Checked = True
                 End Select
 
             Case 1
                 Select Case _rosePlot.Legend.Position
                     Case 0
-                        GetFirstRadioButton().Checked = True
+                        FirstRadioButton.Checked = True
                     Case 1
-                        GetTwentyFirstRadioButton().Checked = True
+                        TwentyFirstRadioButton.Checked = True
                     Case 2
-                        GetTwentiethRadioButton().Checked = True
+                        TwentiethRadioButton.Checked = True
                     Case 3
-                        GetSixteenthRadioButton().Checked = True
+                        SixteenthRadioButton.Checked = True
                     Case 4
-                        GetFifteenthRadioButton().Checked = True
+                        FifteenthRadioButton.Checked = True
                     Case 5
-                        GetFourteenthRadioButton().Checked = True
+                        FourteenthRadioButton.Checked = True
                     Case 7
-                        GetNineteenthRadioButton().Checked = True
+                        NineteenthRadioButton.Checked = True
                     Case 12
-                        GetEighteenthRadioButton().Checked = True
+                        EighteenthRadioButton.Checked = True
                     Case 10
-                        GetSeventeenthRadioButton().Checked = True
+                        SeventeenthRadioButton.Checked = True
                 End Select
         End Select
     End Sub
@@ -349,10 +349,10 @@ Partial Public Class RosePlotFrm
         ind += 1
         If Checked = False Then
             _rosePlot.Line(ind).Active = 0
-            GetEighthPanel().Enabled = False
+            EighthPanel.Enabled = False
         Else
             _rosePlot.Line(ind).Active = 1
-            GetEighthPanel().Enabled = True
+            EighthPanel.Enabled = True
         End If
 
         GetFourthTextBox().Text = _rosePlot.Line(ind).X1
@@ -362,9 +362,9 @@ Partial Public Class RosePlotFrm
 
         ' The preview is drawn on the button returned by the getter and then passed back through
         ' SetSplitButton.
-        Dim lineButton As RenlevoControls.SplitButton = GetSplitButton()
+        Dim lineButton As RenlevoControls.SplitButton = SplitButton
         PlotRenderer3.DrawLinePreview(0, lineButton, _rosePlot.Line(ind).Line)
-        SetSplitButton(lineButton)
+        SplitButton = lineButton
 
     End Sub
 
@@ -375,7 +375,7 @@ Partial Public Class RosePlotFrm
             ' Comments is read from 1, so list item 0 is Comments(1).
             Dim ind As Integer = GetCheckedList4().SelectedIndex + 1
             With _rosePlot.Labs.Comments(ind)
-                If .Active = 0 Then GetPanel02().Enabled = False Else GetPanel02().Enabled = True
+                If .Active = 0 Then Panel02.Enabled = False Else Panel02.Enabled = True
                 GetTextBox01().Text = .Text
 
                 ' LayType selects which layout's location, rotation and shift are shown. For

@@ -40,7 +40,7 @@ Partial Public NotInheritable Class RosePlotFrm
 			Reporting.ChartHelpers.FillComboFromDelimited(targetCombo, VName(ItemNumber - 1))
 			' The filled combo is stored back through DirectCast, which throws if it is not a
 			' ComboBoxNC.
-			SetComboBoxSlot08(DirectCast(targetCombo, RenlevoControls.ComboBoxNC))
+			ComboBoxSlot08 = DirectCast(targetCombo, RenlevoControls.ComboBoxNC)
 
 			With _rosePlot.Legend.TLab(ItemNumber)
 				' Unlike the value label handler, this one writes the row's checked state into
@@ -244,16 +244,16 @@ Partial Public NotInheritable Class RosePlotFrm
 
 		With _rosePlot.ExtraSymbols.Ref(nIndex)
 			If .Active = 0 Then
-				GetPanel03().Enabled = False
+				Panel03.Enabled = False
 			Else
-				GetPanel03().Enabled = True
+				Panel03.Enabled = True
 			End If
 
 			GetTextBox05().Text = .LocationX
 			GetTextBox04().Text = .LocationY
 		End With
 
-		Call Reporting.PlotFormFactory.DrawSymbolImage(3, _rosePlot.ExtraSymbols.Group(nIndex), GetSplitButton01().Image)
+		Call Reporting.PlotFormFactory.DrawSymbolImage(3, _rosePlot.ExtraSymbols.Group(nIndex), SplitButton01.Image)
 
 	End Sub
 

@@ -34,12 +34,12 @@ Partial Public NotInheritable Class RosePlotFrm
             AddHandler Me.GetCheckedList4().ItemCheck, AddressOf Me.OnLegendItemChecked
             ' Six buttons share HandleRoseButtonClick, which can tell them apart only by sender. A
             ' button added here must also be recognised there.
-            AddHandler Me.GetSecondButton().Click, AddressOf Me.HandleRoseButtonClick
-            AddHandler Me.GetButton52().Click, AddressOf Me.HandleRoseButtonClick
-            AddHandler Me.GetButton04().Click, AddressOf Me.HandleRoseButtonClick
-            AddHandler Me.GetButton6().Click, AddressOf Me.HandleRoseButtonClick
-            AddHandler Me.GetButton02().Click, AddressOf Me.HandleRoseButtonClick
-            AddHandler Me.GetButton7().Click, AddressOf Me.HandleRoseButtonClick
+            AddHandler Me.SecondButton.Click, AddressOf Me.HandleRoseButtonClick
+            AddHandler Me.Button52.Click, AddressOf Me.HandleRoseButtonClick
+            AddHandler Me.Button04.Click, AddressOf Me.HandleRoseButtonClick
+            AddHandler Me.Button6.Click, AddressOf Me.HandleRoseButtonClick
+            AddHandler Me.Button02.Click, AddressOf Me.HandleRoseButtonClick
+            AddHandler Me.Button7.Click, AddressOf Me.HandleRoseButtonClick
         End If
         ' _textItems is filled only from index 1 to 11. Index 0 is not set here.
         Me._textItems(1) = StringTable.ReadString(58354)
@@ -65,356 +65,356 @@ Partial Public NotInheritable Class RosePlotFrm
         ' SetScaleComboBox, and GetScaleComboBox through SetScaleComboBox2. Copy each pair as
         ' written rather than deriving one name from the other.
         Dim dataTypeItems As String = StringTable.ReadString(337191)
-        Dim comboBox As ComboBoxNC = Me.GetRingComboBox()
+        Dim comboBox As ComboBoxNC = Me.RingComboBox
         Me.SetComboBoxIndex(comboBox, dataTypeItems, _rosePlot.DataType)
-        Me.SetRingComboBox(comboBox)
+        Me.RingComboBox = comboBox
         Dim magnitudeTypeItems As String = StringTable.ReadString(337417)
-        comboBox = Me.GetComboBox53()
+        comboBox = Me.ComboBox53
         Me.SetComboBoxIndex(comboBox, magnitudeTypeItems, _rosePlot.MagnitudeType)
-        Me.SetComboBox53(comboBox)
+        Me.ComboBox53 = comboBox
         Dim directionItems As String = StringTable.ReadString(337478)
-        comboBox = Me.GetColorComboBox()
+        comboBox = Me.ColorComboBox
         Me.SetComboBoxIndex(comboBox, directionItems, _rosePlot.Direction)
-        Me.SetColorComboBox(comboBox)
+        Me.ColorComboBox = comboBox
         Dim referenceAngleItems As String = StringTable.ReadString(337531)
-        comboBox = Me.GetSeriesComboBox()
+        comboBox = Me.SeriesComboBox
         ' CStr formats numbers with the current culture. A fractional value such as 2.5 appears as
         ' "2,5" where the decimal separator is a comma, so text read back from these boxes is in
         ' that same culture.
         Me.SetComboBoxText(comboBox, referenceAngleItems, CStr(_rosePlot.ReferenceAngle))
-        Me.SetSeriesComboBox(comboBox)
+        Me.SeriesComboBox = comboBox
         Dim interiorObjectItems As String = StringTable.ReadString(337574)
-        comboBox = Me.GetSectorComboBox()
+        comboBox = Me.SectorComboBox
         Me.SetComboBoxIndex(comboBox, interiorObjectItems, _rosePlot.InteriorObjects)
-        Me.SetSectorComboBox(comboBox)
+        Me.SectorComboBox = comboBox
         Dim radiusItems As String = StringTable.ReadString(337641)
-        comboBox = Me.GetScaleComboBox2()
+        comboBox = Me.ScaleComboBox2
         Me.SetComboBoxText(comboBox, radiusItems, CStr(_rosePlot.InteriorObjectsRadius))
-        Me.SetScaleComboBox(comboBox)
+        Me.ScaleComboBox = comboBox
         Dim binItems As String = StringTable.ReadString(337678)
-        comboBox = Me.GetSeriesSelector()
+        comboBox = Me.SeriesSelector
         Me.SetComboBoxText(comboBox, binItems, CStr(_rosePlot.InteriorObjectsBins))
-        Me.SetSeriesSelector(comboBox)
+        Me.SeriesSelector = comboBox
         Dim maxItems As String = StringTable.ReadString(337785)
-        comboBox = Me.GetComboBox7()
+        comboBox = Me.ComboBox7
         Me.SetComboBoxText(comboBox, maxItems, CStr(_rosePlot.InteriorObjectsMax))
-        Me.SetComboBox7(comboBox)
+        Me.ComboBox7 = comboBox
         Dim rawBinItems As String = StringTable.ReadString(337824)
-        comboBox = Me.GetComboBox6()
+        comboBox = Me.ComboBox6
         Me.SetComboBoxText(comboBox, rawBinItems, CStr(_rosePlot.RawDataBins))
-        Me.SetComboBox6(comboBox)
+        Me.ComboBox6 = comboBox
         Dim rawRadiusItems As String = StringTable.ReadString(337956)
-        comboBox = Me.GetComboBox5()
+        comboBox = Me.ComboBox5
         Me.SetComboBoxText(comboBox, rawRadiusItems, CStr(_rosePlot.RawDataRadius))
-        Me.SetComboBox5(comboBox)
+        Me.ComboBox5 = comboBox
         Dim rawWidthItems As String = StringTable.ReadString(338033)
-        comboBox = Me.GetComboBox4()
+        comboBox = Me.ComboBox4
         Me.SetComboBoxText(comboBox, rawWidthItems, CStr(_rosePlot.RawDataWidth))
-        Me.SetComboBox4(comboBox)
+        Me.ComboBox4 = comboBox
         ' One radius list serves three combo boxes: the reference circle radius, the mean symbol
         ' radius and the mean line radius. Editing that string changes all three.
         Dim circleRadiusItems As String = StringTable.ReadString(338062)
-        Dim optionCheck As CheckBox = Me.GetCheckBox13()
-        Dim optionPanel As Panel = Me.GetPanel9()
+        Dim optionCheck As CheckBox = Me.CheckBox13
+        Dim optionPanel As Panel = Me.panel9
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.ShowReferenceCircle)
-        Me.SetPanel92(optionPanel)
-        Me.SetCheckBox13(optionCheck)
-        Dim dropButton As SplitButton = Me.GetSplitButton12()
+        Me.Panel92 = optionPanel
+        Me.CheckBox13 = optionCheck
+        Dim dropButton As SplitButton = Me.SplitButton12
         Me.InitLineGroupButton(dropButton, _rosePlot.ReferenceCircle)
-        Me.SetSplitButton12(dropButton)
-        comboBox = Me.GetComboBox11()
+        Me.SplitButton12 = dropButton
+        comboBox = Me.ComboBox11
         Me.SetComboBoxText(comboBox, circleRadiusItems, CStr(_rosePlot.ReferenceCircleRadius))
-        Me.SetComboBox11(comboBox)
-        optionCheck = Me.GetCheckBox2()
-        optionPanel = Me.GetPanel22()
+        Me.ComboBox11 = comboBox
+        optionCheck = Me.CheckBox2
+        optionPanel = Me.Panel22
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.ShowMeanSymbols)
-        Me.SetPanel22(optionPanel)
-        Me.SetCheckBox2(optionCheck)
-        Dim actionButton As Button = Me.GetButton22()
+        Me.Panel22 = optionPanel
+        Me.CheckBox2 = optionCheck
+        Dim actionButton As Button = Me.Button22
         Me.WireButtonClick(actionButton)
-        Me.SetButton22(actionButton)
-        comboBox = Me.GetComboBox2()
+        Me.Button22 = actionButton
+        comboBox = Me.ComboBox2
         Me.SetComboBoxText(comboBox, circleRadiusItems, CStr(_rosePlot.MeanSymbolRadius))
-        Me.SetComboBox2(comboBox)
-        optionCheck = Me.GetCheckBox12()
-        optionPanel = Me.GetPanel12()
+        Me.ComboBox2 = comboBox
+        optionCheck = Me.CheckBox12
+        optionPanel = Me.Panel12
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.ShowMeanLines)
-        Me.SetPanel12(optionPanel)
-        Me.SetCheckBox12(optionCheck)
-        actionButton = Me.GetButton1()
+        Me.Panel12 = optionPanel
+        Me.CheckBox12 = optionCheck
+        actionButton = Me.Button1
         Me.WireButtonClick(actionButton)
-        Me.SetButton1(actionButton)
-        comboBox = Me.GetComboBox1()
+        Me.Button1 = actionButton
+        comboBox = Me.ComboBox1
         Me.SetComboBoxText(comboBox, circleRadiusItems, CStr(_rosePlot.MeanLineRadius))
-        Me.SetComboBox1(comboBox)
-        optionCheck = Me.GetShowLegendCheckBox()
-        optionPanel = Me.GetFooterPanel2()
+        Me.ComboBox1 = comboBox
+        optionCheck = Me.ShowLegendCheckBox
+        optionPanel = Me.FooterPanel2
         ' The control names in these blocks do not describe the setting they hold.
         ' ShowLegendCheckBox carries ShowInteriorObjectsFills, and ShowGridCheckBox carries
         ' ShowInteriorObjectsBorders. When changing a binding, go by the property passed in, not
         ' the control name.
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.ShowInteriorObjectsFills)
-        Me.SetFooterPanel(optionPanel)
-        Me.SetShowLegendCheckBox(optionCheck)
-        actionButton = Me.GetApplyButton()
+        Me.FooterPanel = optionPanel
+        Me.ShowLegendCheckBox = optionCheck
+        actionButton = Me.ApplyButton
         Me.WireButtonClick(actionButton)
-        Me.SetApplyButton(actionButton)
-        optionCheck = Me.GetShowGridCheckBox()
-        optionPanel = Me.GetButtonPanel()
+        Me.ApplyButton = actionButton
+        optionCheck = Me.ShowGridCheckBox
+        optionPanel = Me.ButtonPanel
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.ShowInteriorObjectsBorders)
-        Me.SetButtonPanel(optionPanel)
-        Me.SetShowGridCheckBox(optionCheck)
-        actionButton = Me.GetCloseButton3()
+        Me.ButtonPanel = optionPanel
+        Me.ShowGridCheckBox = optionCheck
+        actionButton = Me.CloseButton3
         Me.WireButtonClick(actionButton)
-        Me.SetCloseButton2(actionButton)
+        Me.CloseButton2 = actionButton
         Dim groupDisplayItems As String = StringTable.ReadString(338115)
-        comboBox = Me.GetAngleComboBox()
+        comboBox = Me.AngleComboBox
         Me.SetComboBoxIndex(comboBox, groupDisplayItems, _rosePlot.GroupDisplay)
-        Me.SetAngleComboBox(comboBox)
+        Me.AngleComboBox = comboBox
         ' This is the same list as the interior object radius above, so one string edit changes
         ' both combo boxes.
         Dim petalWidthItems As String = StringTable.ReadString(337641)
-        comboBox = Me.GetValueComboBox()
+        comboBox = Me.ValueComboBox
         Me.SetComboBoxText(comboBox, petalWidthItems, CStr(_rosePlot.RosePetalWidth))
-        Me.SetValueComboBox(comboBox)
+        Me.ValueComboBox = comboBox
         Dim basePercentItems As String = StringTable.ReadString(338174)
-        comboBox = Me.GetUnitComboBox2()
+        comboBox = Me.UnitComboBox2
         Me.SetComboBoxText(comboBox, basePercentItems, CStr(_rosePlot.HistogramBasePercent))
-        Me.SetUnitComboBox(comboBox)
+        Me.UnitComboBox = comboBox
         ' List 338201 also supplies the reference circle minor tick count below. List 338224
         ' supplies both the radial axis count and the major tick count.
         Dim circleCountItems As String = StringTable.ReadString(338201)
-        comboBox = Me.GetComboBox51()
+        comboBox = Me.ComboBox51
         Me.SetComboBoxText(comboBox, circleCountItems, CStr(_rosePlot.NumMagnitudeCircles))
-        Me.SetComboBox51(comboBox)
+        Me.ComboBox51 = comboBox
         Dim axisCountItems As String = StringTable.ReadString(338224)
-        comboBox = Me.GetNoteComboBox()
+        comboBox = Me.NoteComboBox
         Me.SetComboBoxText(comboBox, axisCountItems, CStr(_rosePlot.NumRadialAxes))
-        Me.SetNoteComboBox(comboBox)
-        dropButton = Me.GetSplitButton36()
+        Me.NoteComboBox = comboBox
+        dropButton = Me.SplitButton36
         Me.InitLineGroupButton(dropButton, _rosePlot.MagnitudeCircles)
-        Me.SetSplitButton36(dropButton)
-        dropButton = Me.GetSplitButton44()
+        Me.SplitButton36 = dropButton
+        dropButton = Me.SplitButton44
         Me.InitLineGroupButton(dropButton, _rosePlot.MagnitudeLine)
-        Me.SetSplitButton44(dropButton)
-        dropButton = Me.GetExportSplitButton()
+        Me.SplitButton44 = dropButton
+        dropButton = Me.ExportSplitButton
         Me.InitLineGroupButton(dropButton, _rosePlot.RadialAxesLine)
-        Me.SetSplitButton0(dropButton)
-        dropButton = Me.GetSplitButton3()
+        Me.SplitButton0 = dropButton
+        dropButton = Me.SplitButton3
         Me.InitFillSplitButton(dropButton, _rosePlot.AlternateBinFill1)
-        Me.SetSplitButton3(dropButton)
-        dropButton = Me.GetSplitButton1()
+        Me.SplitButton3 = dropButton
+        dropButton = Me.SplitButton1
         Me.InitFillSplitButton(dropButton, _rosePlot.AlternateBinFill2)
-        Me.SetSplitButton1(dropButton)
-        actionButton = Me.GetButton49()
+        Me.SplitButton1 = dropButton
+        actionButton = Me.Button49
         Me.WireButtonClick(actionButton)
-        Me.SetButton49(actionButton)
-        optionCheck = Me.GetCheckBox37()
-        optionPanel = Me.GetPanel35()
+        Me.Button49 = actionButton
+        optionCheck = Me.CheckBox37
+        optionPanel = Me.Panel35
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.ShowMagnitudeCircles)
-        Me.SetPanel35(optionPanel)
-        Me.SetCheckBox37(optionCheck)
-        optionCheck = Me.GetCheckBox50()
-        optionPanel = Me.GetPanel38()
+        Me.Panel35 = optionPanel
+        Me.CheckBox37 = optionCheck
+        optionCheck = Me.CheckBox50
+        optionPanel = Me.Panel38
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.ShowMagnitudeLabels)
-        Me.SetPanel38(optionPanel)
-        Me.SetCheckBox50(optionCheck)
-        optionCheck = Me.GetCheckBox47()
-        optionPanel = Me.GetPanel43()
+        Me.Panel38 = optionPanel
+        Me.CheckBox50 = optionCheck
+        optionCheck = Me.CheckBox47
+        optionPanel = Me.Panel43
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.ShowMagnitudeLine)
-        Me.SetPanel43(optionPanel)
-        Me.SetCheckBox47(optionCheck)
-        optionCheck = Me.GetCheckBox23()
-        optionPanel = Me.GetPanel4()
+        Me.Panel43 = optionPanel
+        Me.CheckBox47 = optionCheck
+        optionCheck = Me.CheckBox23
+        optionPanel = Me.Panel4
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.ShowAlternateBinFill)
-        Me.SetPanel4(optionPanel)
-        Me.SetCheckBox23(optionCheck)
+        Me.Panel4 = optionPanel
+        Me.CheckBox23 = optionCheck
         Dim labelAngleItems As String = StringTable.ReadString(338243)
-        comboBox = Me.GetComboBox45()
+        comboBox = Me.ComboBox45
         Me.SetComboBoxText(comboBox, labelAngleItems, CStr(_rosePlot.MagnitudeLabelAngle))
-        Me.SetComboBox45(comboBox)
-        actionButton = Me.GetBackButton()
+        Me.ComboBox45 = comboBox
+        actionButton = Me.BackButton
         Me.WireButtonClick(actionButton)
-        Me.SetBackButton(actionButton)
-        Dim spinBox As SpinBoxNC = Me.GetSpinBox42()
+        Me.BackButton = actionButton
+        Dim spinBox As SpinBoxNC = Me.SpinBox42
         Me.SetSpinBoxValue(spinBox, _rosePlot.MagnitudeLabelShiftHorizontal)
-        Me.SetSpinBox42(spinBox)
-        spinBox = Me.GetSpinBox41()
+        Me.SpinBox42 = spinBox
+        spinBox = Me.SpinBox41
         Me.SetSpinBoxValue(spinBox, _rosePlot.MagnitudeLabelShiftVertical)
-        Me.SetSpinBox41(spinBox)
+        Me.SpinBox41 = spinBox
         Dim majorTickItems As String = StringTable.ReadString(338224)
-        comboBox = Me.GetComboBox25()
+        comboBox = Me.ComboBox25
         Me.SetComboBoxText(comboBox, majorTickItems, CStr(_rosePlot.ReferenceCircleNumMajorTicks))
-        Me.SetComboBox25(comboBox)
+        Me.ComboBox25 = comboBox
         Dim minorTickItems As String = StringTable.ReadString(338201)
-        comboBox = Me.GetComboBox23()
+        comboBox = Me.ComboBox23
         Me.SetComboBoxText(comboBox, minorTickItems, CStr(_rosePlot.ReferenceCircleNumMinorTicks))
-        Me.SetComboBox23(comboBox)
-        actionButton = Me.GetNextButton()
+        Me.ComboBox23 = comboBox
+        actionButton = Me.NextButton
         Me.WireButtonClick(actionButton)
-        Me.SetNextButton(actionButton)
+        Me.NextButton = actionButton
         Dim labelRadiusItems As String = StringTable.ReadString(338310)
-        comboBox = Me.GetComboBox27()
+        comboBox = Me.ComboBox27
         Me.SetComboBoxText(comboBox, labelRadiusItems, CStr(_rosePlot.ReferenceCircleLabelRadiusAdd))
-        Me.SetComboBox27(comboBox)
-        optionCheck = Me.GetCheckBox22()
-        optionPanel = Me.GetPanel20()
+        Me.ComboBox27 = comboBox
+        optionCheck = Me.CheckBox22
+        optionPanel = Me.Panel20
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.ShowReferenceCircleLabels)
-        Me.SetPanel20(optionPanel)
-        Me.SetCheckBox22(optionCheck)
-        optionCheck = Me.GetCheckBox17()
-        optionPanel = Me.GetPanel18()
+        Me.Panel20 = optionPanel
+        Me.CheckBox22 = optionCheck
+        optionCheck = Me.CheckBox17
+        optionPanel = Me.Panel18
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.ShowReferenceCircleMajorTickmarks)
-        Me.SetPanel18(optionPanel)
-        Me.SetCheckBox17(optionCheck)
-        optionCheck = Me.GetCheckBox14()
-        optionPanel = Me.GetPanel15()
+        Me.Panel18 = optionPanel
+        Me.CheckBox17 = optionCheck
+        optionCheck = Me.CheckBox14
+        optionPanel = Me.panel15
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.ShowReferenceCircleMinorTickmarks)
-        Me.SetPanel15(optionPanel)
-        Me.SetCheckBox14(optionCheck)
-        actionButton = Me.GetButton21()
+        Me.panel15 = optionPanel
+        Me.CheckBox14 = optionCheck
+        actionButton = Me.Button21
         Me.WireButtonClick(actionButton)
-        Me.SetButton21(actionButton)
-        actionButton = Me.GetButton19()
+        Me.Button21 = actionButton
+        actionButton = Me.Button19
         Me.WireButtonClick(actionButton)
-        Me.SetButton19(actionButton)
-        actionButton = Me.GetButton16()
+        Me.Button19 = actionButton
+        actionButton = Me.Button16
         Me.WireButtonClick(actionButton)
-        Me.SetButton16(actionButton)
+        Me.Button16 = actionButton
         Dim colorFromItems As String = StringTable.ReadString(338371)
-        comboBox = Me.GetComboBox29()
+        comboBox = Me.ComboBox29
         Me.SetComboBoxIndex(comboBox, colorFromItems, _rosePlot.LegendSymbolColorFrom)
-        Me.SetComboBox29(comboBox)
+        Me.ComboBox29 = comboBox
         ' BinOffset and BinOffsetData share one list of suggested values.
         Dim binOffsetItems As String = StringTable.ReadString(338400)
-        comboBox = Me.GetComboBox31()
+        comboBox = Me.ComboBox31
         Me.SetComboBoxText(comboBox, binOffsetItems, CStr(_rosePlot.BinOffset))
-        Me.SetComboBox31(comboBox)
-        comboBox = Me.GetComboBox3()
+        Me.ComboBox31 = comboBox
+        comboBox = Me.ComboBox3
         Me.SetComboBoxText(comboBox, binOffsetItems, CStr(_rosePlot.BinOffsetData))
-        Me.SetComboBox3(comboBox)
-        optionCheck = Me.GetCheckBoxSlot030()
-        optionPanel = Me.GetPanelNc7()
+        Me.ComboBox3 = comboBox
+        optionCheck = Me.CheckBoxSlot030
+        optionPanel = Me.PanelNC7
         ' Title1 and Title2 each use indices 0 to 3. Indices 0 and 2 take their suggestions from
         ' title1Items or title2Items, while indices 1 and 3 share titleTextItems. The load order
         ' is 2, 3, 0, 1. Each check box, panel and combo box is tied to one fixed index, so
         ' reordering the blocks is harmless, but swapping an index is not.
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.Labs.Title1(2).Active)
-        Me.SetPanelNc7(optionPanel)
-        Me.SetCheckBoxSlot031(optionCheck)
+        Me.PanelNC7 = optionPanel
+        Me.CheckBoxSlot031 = optionCheck
         Dim title1Items As String = StringTable.ReadString(338455)
         Dim title2Items As String = StringTable.ReadString(338655)
         Dim titleTextItems As String = StringTable.ReadString(59350)
         comboBox = Me.GetComboBoxSlot048()
         Me.SetComboBoxText(comboBox, title1Items, _rosePlot.Labs.Title1(2).Text)
-        Me.SetComboBoxSlot049(comboBox)
-        optionCheck = Me.GetCheckBoxSlot038()
-        optionPanel = Me.GetPanelNc6()
+        Me.ComboBoxSlot049 = comboBox
+        optionCheck = Me.CheckBoxSlot038
+        optionPanel = Me.PanelNC6
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.Labs.Title2(2).Active)
-        Me.SetPanelNc6(optionPanel)
-        Me.SetCheckBoxSlot039(optionCheck)
-        comboBox = Me.GetComboBoxSlot042()
+        Me.PanelNC6 = optionPanel
+        Me.CheckBoxSlot039 = optionCheck
+        comboBox = Me.ComboBoxSlot042
         Me.SetComboBoxText(comboBox, title2Items, _rosePlot.Labs.Title2(2).Text)
-        Me.SetComboBoxSlot043(comboBox)
-        optionCheck = Me.GetCheckBoxSlot046()
-        optionPanel = Me.GetPanelNc5()
+        Me.ComboBoxSlot043 = comboBox
+        optionCheck = Me.CheckBoxSlot046
+        optionPanel = Me.PanelNC5
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.Labs.Title1(3).Active)
-        Me.SetPanelNc5(optionPanel)
-        Me.SetCheckBoxSlot047(optionCheck)
-        comboBox = Me.GetComboBoxSlot040()
+        Me.PanelNC5 = optionPanel
+        Me.CheckBoxSlot047 = optionCheck
+        comboBox = Me.ComboBoxSlot040
         Me.SetComboBoxText(comboBox, titleTextItems, _rosePlot.Labs.Title1(3).Text)
-        Me.SetComboBoxSlot041(comboBox)
-        optionCheck = Me.GetCheckBoxSlot044()
-        optionPanel = Me.GetPanelNc4()
+        Me.ComboBoxSlot041 = comboBox
+        optionCheck = Me.CheckBoxSlot044
+        optionPanel = Me.PanelNC4
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.Labs.Title2(3).Active)
-        Me.SetPanelNc4(optionPanel)
-        Me.SetCheckBoxSlot045(optionCheck)
-        comboBox = Me.GetComboBoxSlot036()
+        Me.PanelNC4 = optionPanel
+        Me.CheckBoxSlot045 = optionCheck
+        comboBox = Me.ComboBoxSlot036
         Me.SetComboBoxText(comboBox, titleTextItems, _rosePlot.Labs.Title2(3).Text)
-        Me.SetComboBoxSlot037(comboBox)
-        optionCheck = Me.GetCheckBoxNc3()
-        optionPanel = Me.GetPanelNc3()
+        Me.ComboBoxSlot037 = comboBox
+        optionCheck = Me.CheckBoxNC3
+        optionPanel = Me.PanelNC3
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.Labs.Title1(0).Active)
-        Me.SetPanelNc3(optionPanel)
-        Me.SetCheckBoxNc3(optionCheck)
-        comboBox = Me.GetComboBoxNc2()
+        Me.PanelNC3 = optionPanel
+        Me.CheckBoxNC3 = optionCheck
+        comboBox = Me.ComboBoxNC2
         Me.SetComboBoxText(comboBox, title1Items, _rosePlot.Labs.Title1(0).Text)
-        Me.SetComboBoxNc2(comboBox)
-        optionCheck = Me.GetCheckBoxNc4()
-        optionPanel = Me.GetPanelNc2()
+        Me.ComboBoxNC2 = comboBox
+        optionCheck = Me.CheckBoxNC4
+        optionPanel = Me.PanelNC2
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.Labs.Title2(0).Active)
-        Me.SetPanelNc2(optionPanel)
-        Me.SetCheckBoxNc4(optionCheck)
-        comboBox = Me.GetComboBoxNc1()
+        Me.PanelNC2 = optionPanel
+        Me.CheckBoxNC4 = optionCheck
+        comboBox = Me.ComboBoxNC1
         Me.SetComboBoxText(comboBox, title2Items, _rosePlot.Labs.Title2(0).Text)
-        Me.SetComboBoxNc1(comboBox)
-        optionCheck = Me.GetCheckBoxNc1()
-        optionPanel = Me.GetPanelNc9()
+        Me.ComboBoxNC1 = comboBox
+        optionCheck = Me.CheckBoxNC1
+        optionPanel = Me.PanelNC9
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.Labs.Title1(1).Active)
-        Me.SetPanelNc9(optionPanel)
-        Me.SetCheckBoxNc1(optionCheck)
-        comboBox = Me.GetComboBoxSlot106()
+        Me.PanelNC9 = optionPanel
+        Me.CheckBoxNC1 = optionCheck
+        comboBox = Me.ComboBoxSlot106
         Me.SetComboBoxText(comboBox, titleTextItems, _rosePlot.Labs.Title1(1).Text)
-        Me.SetComboBoxSlot107(comboBox)
-        optionCheck = Me.GetCheckBoxNc2()
-        optionPanel = Me.GetPanelNc8()
+        Me.ComboBoxSlot107 = comboBox
+        optionCheck = Me.CheckBoxNC2
+        optionPanel = Me.PanelNC8
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.Labs.Title2(1).Active)
-        Me.SetPanelNc8(optionPanel)
-        Me.SetCheckBoxNc2(optionCheck)
-        comboBox = Me.GetComboBoxSlot100()
+        Me.PanelNC8 = optionPanel
+        Me.CheckBoxNC2 = optionCheck
+        comboBox = Me.ComboBoxSlot100
         Me.SetComboBoxText(comboBox, titleTextItems, _rosePlot.Labs.Title2(1).Text)
-        Me.SetComboBoxSlot101(comboBox)
-        actionButton = Me.GetButtonSlot026()
+        Me.ComboBoxSlot101 = comboBox
+        actionButton = Me.ButtonSlot026
         Me.WireButtonClick(actionButton)
-        Me.SetButtonSlot027(actionButton)
-        actionButton = Me.GetButtonSlot034()
+        Me.ButtonSlot027 = actionButton
+        actionButton = Me.ButtonSlot034
         Me.WireButtonClick(actionButton)
-        Me.SetButtonSlot035(actionButton)
-        actionButton = Me.GetButtonSlot050()
+        Me.ButtonSlot035 = actionButton
+        actionButton = Me.ButtonSlot050
         Me.WireButtonClick(actionButton)
-        Me.SetButtonSlot051(actionButton)
-        actionButton = Me.GetButtonSlot032()
+        Me.ButtonSlot051 = actionButton
+        actionButton = Me.ButtonSlot032
         Me.WireButtonClick(actionButton)
-        Me.SetButtonSlot033(actionButton)
-        actionButton = Me.GetButtonSlot080()
+        Me.ButtonSlot033 = actionButton
+        actionButton = Me.ButtonSlot080
         Me.WireButtonClick(actionButton)
-        Me.SetButtonSlot081(actionButton)
-        actionButton = Me.GetButtonSlot084()
+        Me.ButtonSlot081 = actionButton
+        actionButton = Me.ButtonSlot084
         Me.WireButtonClick(actionButton)
-        Me.SetButtonSlot085(actionButton)
-        actionButton = Me.GetButtonSlot082()
+        Me.ButtonSlot085 = actionButton
+        actionButton = Me.ButtonSlot082
         Me.WireButtonClick(actionButton)
-        Me.SetButtonSlot083(actionButton)
-        actionButton = Me.GetButtonSlot078()
+        Me.ButtonSlot083 = actionButton
+        actionButton = Me.ButtonSlot078
         Me.WireButtonClick(actionButton)
-        Me.SetButtonSlot079(actionButton)
-        actionButton = Me.GetButtonNc5()
+        Me.ButtonSlot079 = actionButton
+        actionButton = Me.ButtonNC5
         Me.WireButtonClick(actionButton)
-        Me.SetButtonNc5(actionButton)
-        actionButton = Me.GetButtonNc3()
+        Me.ButtonNC5 = actionButton
+        actionButton = Me.ButtonNC3
         Me.WireButtonClick(actionButton)
-        Me.SetButtonNc3(actionButton)
-        actionButton = Me.GetButtonSlot108()
+        Me.ButtonNC3 = actionButton
+        actionButton = Me.ButtonSlot108
         Me.WireButtonClick(actionButton)
-        Me.SetButtonNc1(actionButton)
-        actionButton = Me.GetButtonSlot102()
+        Me.ButtonNC1 = actionButton
+        actionButton = Me.ButtonSlot102
         Me.WireButtonClick(actionButton)
-        Me.SetButtonSlot103(actionButton)
-        actionButton = Me.GetButtonNc4()
+        Me.ButtonSlot103 = actionButton
+        actionButton = Me.ButtonNC4
         Me.WireButtonClick(actionButton)
-        Me.SetButtonNc4(actionButton)
-        actionButton = Me.GetButtonNc2()
+        Me.ButtonNC4 = actionButton
+        actionButton = Me.ButtonNC2
         Me.WireButtonClick(actionButton)
-        Me.SetButtonNc2(actionButton)
-        actionButton = Me.GetButtonSlot104()
+        Me.ButtonNC2 = actionButton
+        actionButton = Me.ButtonSlot104
         Me.WireButtonClick(actionButton)
-        Me.SetButtonSlot105(actionButton)
-        actionButton = Me.GetButtonSlot098()
+        Me.ButtonSlot105 = actionButton
+        actionButton = Me.ButtonSlot098
         Me.WireButtonClick(actionButton)
-        Me.SetButtonSlot099(actionButton)
-        actionButton = Me.GetButton03()
+        Me.ButtonSlot099 = actionButton
+        actionButton = Me.Button03
         Me.WireButtonClick(actionButton)
-        Me.SetButton03(actionButton)
+        Me.Button03 = actionButton
         Me.FillCommentList(0)
         ' Only comment entry 1 is shown in the edit fields. Its vertical and horizontal location,
         ' rotation and shifts are read at the slot given by that entry's own LayType. Comments
@@ -424,124 +424,124 @@ Partial Public NotInheritable Class RosePlotFrm
         Dim commentIndex As Integer = 1
         Dim textBox As TextBoxNC = Me.GetTextBox01()
         Me.SetTextBoxText(0, textBox, comments(commentIndex).Text)
-        Me.SetTextBox01(textBox)
+        Me.TextBox01 = textBox
         textBox = Me.GetTextBox03()
         Me.SetTextBoxText(0, textBox, comments(commentIndex).LocationV(comments(commentIndex).LayType))
-        Me.SetTextBox03(textBox)
+        Me.TextBox03 = textBox
         textBox = Me.GetTextBox02()
         Me.SetTextBoxText(0, textBox, comments(commentIndex).LocationH(comments(commentIndex).LayType))
-        Me.SetTextBox02(textBox)
+        Me.TextBox02 = textBox
         spinBox = Me.GetSpinBox01()
         Me.SetSpinBoxValue(spinBox, comments(commentIndex).Rotation(comments(commentIndex).LayType))
-        Me.SetSpinBox01(spinBox)
+        Me.SpinBox01 = spinBox
         spinBox = Me.GetSpinBox02()
         Me.SetSpinBoxValue(spinBox, comments(commentIndex).ShiftV(comments(commentIndex).LayType))
-        Me.SetSpinBox02(spinBox)
+        Me.SpinBox02 = spinBox
         spinBox = Me.GetSpinBox03()
         Me.SetSpinBoxValue(spinBox, comments(commentIndex).ShiftH(comments(commentIndex).LayType))
-        Me.SetSpinBox03(spinBox)
+        Me.SpinBox03 = spinBox
         PlotFormFactory.BuildExtraLines(_rosePlot.NumExtraLines, _rosePlot.ExtraLines, _rosePlot.ExtraLineAddEnds, _rosePlot.GridLine1(0), _rosePlot.GridLine2(0), _rosePlot.GridLine1(1), _rosePlot.GridLine2(1))
         Me.RebuildLegendLines()
-        optionCheck = Me.GetCheckBox3()
-        optionPanel = Me.GetPanel42()
+        optionCheck = Me.CheckBox3
+        optionPanel = Me.Panel42
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.Symbols.ShowSymbols)
-        Me.SetPanel42(optionPanel)
-        Me.SetCheckBox3(optionCheck)
-        actionButton = Me.GetButton32()
+        Me.Panel42 = optionPanel
+        Me.CheckBox3 = optionCheck
+        actionButton = Me.Button32
         Me.WireButtonClick(actionButton)
-        Me.SetButton32(actionButton)
+        Me.Button32 = actionButton
         ' Only symbol reference 1 and extra symbol group 1 are loaded here. Ref and Group must
         ' each hold an element at index 1, or the reads throw IndexOutOfRangeException.
         Dim symbolRefs As LegendStructures.SymbolRefStructure() = _rosePlot.ExtraSymbols.Ref
         Dim refIndex As Integer = 1
         textBox = Me.GetTextBox05()
         Me.SetTextBoxText(0, textBox, symbolRefs(refIndex).LocationX)
-        Me.SetTextBox05(textBox)
+        Me.TextBox05 = textBox
         textBox = Me.GetTextBox04()
         Me.SetTextBoxText(0, textBox, symbolRefs(refIndex).LocationY)
-        Me.SetTextBox04(textBox)
-        dropButton = Me.GetSplitButton01()
+        Me.TextBox04 = textBox
+        dropButton = Me.SplitButton01
         Me.ApplySymbolImage(dropButton, _rosePlot.ExtraSymbols.Group(1))
-        Me.SetSplitButton01(dropButton)
+        Me.SplitButton01 = dropButton
         Me.FillExtraGroupList(0)
-        actionButton = Me.GetButton42()
+        actionButton = Me.Button42
         Me.WireButtonClick(actionButton)
-        Me.SetButton4(actionButton)
-        actionButton = Me.GetButton3()
+        Me.Button4 = actionButton
+        actionButton = Me.Button3
         Me.WireButtonClick(actionButton)
-        Me.SetButton3(actionButton)
-        actionButton = Me.GetCloseButton()
+        Me.Button3 = actionButton
+        actionButton = Me.CloseButton
         Me.WireButtonClick(actionButton)
-        Me.SetCloseButton(actionButton)
-        actionButton = Me.GetExportButton()
+        Me.CloseButton = actionButton
+        actionButton = Me.ExportButton
         Me.WireButtonClick(actionButton)
-        Me.SetExportButton(actionButton)
-        actionButton = Me.GetButton9()
+        Me.ExportButton = actionButton
+        actionButton = Me.Button9
         Me.WireButtonClick(actionButton)
-        Me.SetButton9(actionButton)
-        actionButton = Me.GetButton8()
+        Me.Button9 = actionButton
+        actionButton = Me.Button8
         Me.WireButtonClick(actionButton)
-        Me.SetButton8(actionButton)
-        actionButton = Me.GetButton11()
+        Me.Button8 = actionButton
+        actionButton = Me.Button11
         Me.WireButtonClick(actionButton)
-        Me.SetButton11(actionButton)
-        actionButton = Me.GetButton10()
+        Me.Button11 = actionButton
+        actionButton = Me.Button10
         Me.WireButtonClick(actionButton)
-        Me.SetButton10(actionButton)
+        Me.Button10 = actionButton
         Me.FillListBox(0)
-        optionCheck = Me.GetGridCheckBox()
-        optionPanel = Me.GetLegendPanel()
+        optionCheck = Me.GridCheckBox
+        optionPanel = Me.LegendPanel
         ' Here too the names differ from the settings. GridCheckBox holds ShowBackgroundFrame,
         ' LabelsCheckBox holds ShowBackgroundFill, and AxesCheckBox holds ShowInteriorFill.
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.PD.ShowBackgroundFrame)
-        Me.SetLegendPanel2(optionPanel)
-        Me.SetGridCheckBox(optionCheck)
-        optionCheck = Me.GetLabelsCheckBox()
-        optionPanel = Me.GetFooterPanel()
+        Me.LegendPanel2 = optionPanel
+        Me.GridCheckBox = optionCheck
+        optionCheck = Me.LabelsCheckBox
+        optionPanel = Me.FooterPanel
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.PD.ShowBackgroundFill)
-        Me.SetFooterPanel2(optionPanel)
-        Me.SetLabelsCheckBox(optionCheck)
-        optionCheck = Me.GetAxesCheckBox()
-        optionPanel = Me.GetInnerPanel()
+        Me.FooterPanel2 = optionPanel
+        Me.LabelsCheckBox = optionCheck
+        optionCheck = Me.AxesCheckBox
+        optionPanel = Me.InnerPanel
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.PD.ShowInteriorFill)
-        Me.SetInnerPanel(optionPanel)
-        Me.SetAxesCheckBox(optionCheck)
-        dropButton = Me.GetExportSplitButton2()
+        Me.InnerPanel = optionPanel
+        Me.AxesCheckBox = optionCheck
+        dropButton = Me.ExportSplitButton2
         Me.InitLineGroupButton(dropButton, _rosePlot.PD.BackgroundFrame)
-        Me.SetExportSplitButton(dropButton)
-        dropButton = Me.GetSplitButtonSlot054()
+        Me.ExportSplitButton = dropButton
+        dropButton = Me.SplitButtonSlot054
         Me.InitFillSplitButton(dropButton, _rosePlot.PD.BackgroundFill)
-        Me.SetSplitButtonSlot055(dropButton)
-        dropButton = Me.GetSplitButtonSlot052()
+        Me.SplitButtonSlot055 = dropButton
+        dropButton = Me.SplitButtonSlot052
         Me.InitFillSplitButton(dropButton, _rosePlot.PD.InteriorFill)
-        Me.SetSplitButtonSlot053(dropButton)
-        spinBox = Me.GetSpinBoxNc6()
+        Me.SplitButtonSlot053 = dropButton
+        spinBox = Me.SpinBoxNC6
         Me.SetSpinBoxValue(spinBox, _rosePlot.PD.BackgroundTransparency)
-        Me.SetSpinBoxNc6(spinBox)
-        spinBox = Me.GetSpinBoxNc5()
+        Me.SpinBoxNC6 = spinBox
+        spinBox = Me.SpinBoxNC5
         Me.SetSpinBoxValue(spinBox, _rosePlot.PD.InteriorTransparency)
-        Me.SetSpinBoxNc5(spinBox)
-        spinBox = Me.GetSpinBoxNc1()
+        Me.SpinBoxNC5 = spinBox
+        spinBox = Me.SpinBoxNC1
         ' The page margins are loaded in the order 2, 3, 0, 1 into SpinBoxNc1 to SpinBoxNc4. The
         ' tie is by index, so swapping the Margin index in two of these blocks swaps which margin
         ' each box edits.
         Me.SetSpinBoxValue(spinBox, _rosePlot.PD.Margin(2))
-        Me.SetSpinBoxNc1(spinBox)
-        spinBox = Me.GetSpinBoxNc2()
+        Me.SpinBoxNC1 = spinBox
+        spinBox = Me.SpinBoxNC2
         Me.SetSpinBoxValue(spinBox, _rosePlot.PD.Margin(3))
-        Me.SetSpinBoxNc2(spinBox)
-        spinBox = Me.GetSpinBoxNc4()
+        Me.SpinBoxNC2 = spinBox
+        spinBox = Me.SpinBoxNC4
         Me.SetSpinBoxValue(spinBox, _rosePlot.PD.Margin(0))
-        Me.SetSpinBoxNc4(spinBox)
-        spinBox = Me.GetSpinBoxNc3()
+        Me.SpinBoxNC4 = spinBox
+        spinBox = Me.SpinBoxNC3
         Me.SetSpinBoxValue(spinBox, _rosePlot.PD.Margin(1))
-        Me.SetSpinBoxNc3(spinBox)
-        spinBox = Me.get_SpinBox05()
+        Me.SpinBoxNC3 = spinBox
+        spinBox = Me.SpinBox05
         Me.SetSpinBoxValue(spinBox, _rosePlot.PD.DataHeight)
-        Me.set_SpinBox05(spinBox)
-        spinBox = Me.get_SpinBox04()
+        Me.SpinBox05 = spinBox
+        spinBox = Me.SpinBox04
         Me.SetSpinBoxValue(spinBox, _rosePlot.PD.DataWidth)
-        Me.set_SpinBox04(spinBox)
+        Me.SpinBox04 = spinBox
         ' These five panels are disabled on every load, whatever the stored settings are.
         Me.PanelNC5().Enabled = False
         Me.GetPanel92().Enabled = False
@@ -559,184 +559,184 @@ Partial Public NotInheritable Class RosePlotFrm
         If Me.GetCheckedListBox1().Items.Count > 0 Then
             Me.GetCheckedListBox1().SelectedIndex = 0
         End If
-        actionButton = Me.GetButtonSlot086()
+        actionButton = Me.ButtonSlot086
         Me.WireButtonClick(actionButton)
-        Me.SetButtonSlot087(actionButton)
-        actionButton = Me.GetButton92()
+        Me.ButtonSlot087 = actionButton
+        actionButton = Me.Button92
         Me.WireButtonClick(actionButton)
-        Me.SetButton93(actionButton)
+        Me.Button93 = actionButton
         Me.SyncLegendRadioButtons()
-        optionCheck = Me.GetCheckBox98()
-        optionPanel = Me.GetPanel86()
+        optionCheck = Me.CheckBox98
+        optionPanel = Me.Panel86
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.Legend.Label.Active)
-        Me.SetPanel87(optionPanel)
-        Me.SetCheckBox99(optionCheck)
-        optionCheck = Me.GetCheckBox88()
-        optionPanel = Me.GetPanel90()
+        Me.Panel87 = optionPanel
+        Me.CheckBox99 = optionCheck
+        optionCheck = Me.CheckBox88
+        optionPanel = Me.Panel90
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.Legend.Label2.Active)
-        Me.SetPanel91(optionPanel)
-        Me.SetCheckBox89(optionCheck)
-        optionCheck = Me.GetCheckBoxSlot028()
+        Me.Panel91 = optionPanel
+        Me.CheckBox89 = optionCheck
+        optionCheck = Me.CheckBoxSlot028
         Me.BindCheckToState(optionCheck, _rosePlot.Legend.Active)
-        Me.SetCheckBoxSlot029(optionCheck)
-        optionCheck = Me.get_CheckBox01()
-        optionPanel = Me.get_Panel01()
+        Me.CheckBoxSlot029 = optionCheck
+        optionCheck = Me.CheckBox01
+        optionPanel = Me.Panel01
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.Legend.ShowFrame)
-        Me.set_Panel01(optionPanel)
-        Me.set_CheckBox01(optionCheck)
-        optionCheck = Me.get_CheckBox02()
-        optionPanel = Me.get_Panel02()
+        Me.Panel01 = optionPanel
+        Me.CheckBox01 = optionCheck
+        optionCheck = Me.CheckBox02
+        optionPanel = Me.Panel02
         Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.Legend.ShowFill)
-        Me.set_Panel02(optionPanel)
-        Me.set_CheckBox02(optionCheck)
-        optionCheck = Me.GetCheckBox66()
-        optionPanel = Me.GetPanel68()
-        Dim extraPanel As Panel = Me.GetPanel1()
+        Me.Panel02 = optionPanel
+        Me.CheckBox02 = optionCheck
+        optionCheck = Me.CheckBox66
+        optionPanel = Me.Panel68
+        Dim extraPanel As Panel = Me.Panel1
         ' ShowGroups drives two panels from one check box through BindCheckToPanels.
         Me.BindCheckToPanels(optionCheck, optionPanel, extraPanel, _rosePlot.Legend.ShowGroups)
-        Me.SetPanel1(extraPanel)
-        Me.SetPanel69(optionPanel)
-        Me.SetCheckBox67(optionCheck)
+        Me.Panel1 = extraPanel
+        Me.Panel69 = optionPanel
+        Me.CheckBox67 = optionCheck
         optionCheck = Me.GetCheckBox82()
         ' The NewColumn flags for the group, text, value and size labels are bound to check boxes
         ' only, with no panel. Each reads element 1 of its label array.
         Me.BindCheckToState(optionCheck, _rosePlot.Legend.GLab(1).NewColumn)
-        Me.SetCheckBox83(optionCheck)
+        Me.CheckBox83 = optionCheck
         optionCheck = Me.GetCheckBox7()
         Me.BindCheckToState(optionCheck, _rosePlot.Legend.TLab(1).NewColumn)
-        Me.SetCheckBox7(optionCheck)
+        Me.CheckBox7 = optionCheck
         optionCheck = Me.CheckBoxNC3()
         Me.BindCheckToState(optionCheck, _rosePlot.Legend.VLab(1).NewColumn)
-        Me.CheckBoxNC3(optionCheck)
+        Me.CheckBoxNC3 = optionCheck
         optionCheck = Me.GetCheckBoxSlot43()
         Me.BindCheckToState(optionCheck, _rosePlot.Legend.SLab(1).NewColumn)
-        Me.SetCheckBoxSlot43(optionCheck)
+        Me.CheckBoxSlot43 = optionCheck
         optionCheck = Me.GetCheckBox104()
-        extraPanel = Me.GetPanel100()
+        extraPanel = Me.Panel100
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.GLab(1).ShowVertSpace)
-        Me.SetPanel101(extraPanel)
-        Me.SetCheckBox105(optionCheck)
+        Me.Panel101 = extraPanel
+        Me.CheckBox105 = optionCheck
         optionCheck = Me.GetCheckBox6()
-        extraPanel = Me.GetPanel11()
+        extraPanel = Me.Panel11
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.TLab(1).ShowVertSpace)
-        Me.SetPanel11(extraPanel)
-        Me.SetCheckBox6(optionCheck)
+        Me.Panel11 = extraPanel
+        Me.CheckBox6 = optionCheck
         optionCheck = Me.CheckBoxNC2()
         extraPanel = Me.PanelNC7()
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.VLab(1).ShowVertSpace)
-        Me.PanelNC7(extraPanel)
-        Me.CheckBoxNC2(optionCheck)
+        Me.PanelNC7 = extraPanel
+        Me.CheckBoxNC2 = optionCheck
         optionCheck = Me.GetCheckBoxSlot42()
-        extraPanel = Me.GetPanelSlot40()
+        extraPanel = Me.PanelSlot40
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.SLab(1).ShowVertSpace)
-        Me.SetPanelSlot40(extraPanel)
-        Me.SetCheckBoxSlot42(optionCheck)
+        Me.PanelSlot40 = extraPanel
+        Me.CheckBoxSlot42 = optionCheck
         optionCheck = Me.GetCheckBox1()
-        extraPanel = Me.GetPanel2()
+        extraPanel = Me.Panel2
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.GLab(1).CustomTitle)
-        Me.SetPanel2(extraPanel)
-        Me.SetCheckBox1(optionCheck)
+        Me.Panel2 = extraPanel
+        Me.CheckBox1 = optionCheck
         optionCheck = Me.GetCheckBox5()
-        extraPanel = Me.GetPanel10()
+        extraPanel = Me.panel10
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.TLab(1).CustomTitle)
-        Me.SetPanel10(extraPanel)
-        Me.SetCheckBox5(optionCheck)
+        Me.panel10 = extraPanel
+        Me.CheckBox5 = optionCheck
         optionCheck = Me.CheckBoxNC1()
         extraPanel = Me.PanelNC6()
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.VLab(1).CustomTitle)
-        Me.PanelNC6(extraPanel)
-        Me.CheckBoxNC1(optionCheck)
+        Me.PanelNC6 = extraPanel
+        Me.CheckBoxNC1 = optionCheck
         optionCheck = Me.GetCheckBoxSlot39()
-        extraPanel = Me.GetPanelSlot35()
+        extraPanel = Me.PanelSlot35
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.SLab(1).CustomTitle)
-        Me.SetPanelSlot35(extraPanel)
-        Me.SetCheckBoxSlot39(optionCheck)
+        Me.PanelSlot35 = extraPanel
+        Me.CheckBoxSlot39 = optionCheck
         Dim legendLabelItems As String = StringTable.ReadString(60160)
-        comboBox = Me.GetComboBoxSlot022()
+        comboBox = Me.ComboBoxSlot022
         Me.SetComboBoxText(comboBox, legendLabelItems, _rosePlot.Legend.Label.Text)
-        Me.SetComboBoxSlot023(comboBox)
-        comboBox = Me.GetComboBox94()
+        Me.ComboBoxSlot023 = comboBox
+        comboBox = Me.ComboBox94
         Me.SetComboBoxText(comboBox, legendLabelItems, _rosePlot.Legend.Label2.Text)
-        Me.SetComboBox95(comboBox)
-        dropButton = Me.get_SplitButton02()
+        Me.ComboBox95 = comboBox
+        dropButton = Me.SplitButton02
         Me.InitFillSplitButton(dropButton, _rosePlot.Legend.Fill)
-        Me.set_SplitButton02(dropButton)
-        dropButton = Me.get_SplitButton01()
+        Me.SplitButton02 = dropButton
+        dropButton = Me.SplitButton01
         Me.InitLineGroupButton(dropButton, _rosePlot.Legend.Frame)
-        Me.set_SplitButton01(dropButton)
-        actionButton = Me.GetButtonSlot024()
+        Me.SplitButton01 = dropButton
+        actionButton = Me.ButtonSlot024
         Me.WireButtonClick(actionButton)
-        Me.SetButtonSlot025(actionButton)
-        actionButton = Me.GetButton96()
+        Me.ButtonSlot025 = actionButton
+        actionButton = Me.Button96
         Me.WireButtonClick(actionButton)
-        Me.SetButton97(actionButton)
-        actionButton = Me.GetButton05()
+        Me.Button97 = actionButton
+        actionButton = Me.Button05
         Me.WireButtonClick(actionButton)
-        Me.SetButton05(actionButton)
-        actionButton = Me.GetFirstButton()
+        Me.Button05 = actionButton
+        actionButton = Me.FirstButton
         Me.WireButtonClick(actionButton)
-        Me.SetFirstButton(actionButton)
-        actionButton = Me.GetButton07()
+        Me.FirstButton = actionButton
+        actionButton = Me.Button07
         Me.WireButtonClick(actionButton)
-        Me.SetButton07(actionButton)
-        actionButton = Me.GetButton06()
+        Me.Button07 = actionButton
+        actionButton = Me.Button06
         Me.WireButtonClick(actionButton)
-        Me.SetButton06(actionButton)
-        actionButton = Me.GetButtonSlot28()
+        Me.Button06 = actionButton
+        actionButton = Me.ButtonSlot28
         Me.WireButtonClick(actionButton)
-        Me.SetButtonSlot28(actionButton)
-        actionButton = Me.GetButtonSlot07()
+        Me.ButtonSlot28 = actionButton
+        actionButton = Me.ButtonSlot07
         Me.WireButtonClick(actionButton)
-        Me.SetButtonSlot07(actionButton)
-        actionButton = Me.GetButtonSlot27()
+        Me.ButtonSlot07 = actionButton
+        actionButton = Me.ButtonSlot27
         Me.WireButtonClick(actionButton)
-        Me.SetButtonSlot27(actionButton)
-        actionButton = Me.GetButtonSlot05()
+        Me.ButtonSlot27 = actionButton
+        actionButton = Me.ButtonSlot05
         Me.WireButtonClick(actionButton)
-        Me.SetButtonSlot05(actionButton)
-        actionButton = Me.GetPrintButton2()
+        Me.ButtonSlot05 = actionButton
+        actionButton = Me.PrintButton2
         Me.WireButtonClick(actionButton)
-        Me.SetPrintButton(actionButton)
+        Me.PrintButton = actionButton
         actionButton = Me.ButtonNC6()
         Me.WireButtonClick(actionButton)
-        Me.ButtonNC6(actionButton)
-        actionButton = Me.GetSaveButton()
+        Me.ButtonNC6 = actionButton
+        actionButton = Me.SaveButton
         Me.WireButtonClick(actionButton)
-        Me.SetSaveButton(actionButton)
+        Me.SaveButton = actionButton
         actionButton = Me.ButtonNC5()
         Me.WireButtonClick(actionButton)
-        Me.ButtonNC5(actionButton)
+        Me.ButtonNC5 = actionButton
         actionButton = Me.ButtonNC2()
         Me.WireButtonClick(actionButton)
-        Me.ButtonNC2(actionButton)
-        actionButton = Me.GetButtonSlot52()
+        Me.ButtonNC2 = actionButton
+        actionButton = Me.ButtonSlot52
         Me.WireButtonClick(actionButton)
-        Me.SetButtonSlot52(actionButton)
+        Me.ButtonSlot52 = actionButton
         actionButton = Me.ButtonNC1()
         Me.WireButtonClick(actionButton)
-        Me.ButtonNC1(actionButton)
-        actionButton = Me.GetButtonSlot50()
+        Me.ButtonNC1 = actionButton
+        actionButton = Me.ButtonSlot50
         Me.WireButtonClick(actionButton)
-        Me.SetButtonSlot50(actionButton)
-        spinBox = Me.GetSecondSpinBox()
+        Me.ButtonSlot50 = actionButton
+        spinBox = Me.SecondSpinBox
         Me.SetSpinBoxValue(spinBox, _rosePlot.Ex.NumGroups)
-        Me.SetSecondSpinBox(spinBox)
-        spinBox = Me.GetSpinBox()
+        Me.SecondSpinBox = spinBox
+        spinBox = Me.SpinBox
         Me.SetSpinBoxValue(spinBox, _rosePlot.Ex.NumPointsPerGroup)
-        Me.SetSpinBox(spinBox)
+        Me.SpinBox = spinBox
         Dim yRangeItems As String = StringTable.ReadString(60213)
-        comboBox = Me.GetScaleComboBox()
+        comboBox = Me.ScaleComboBox
         Me.SetComboBoxText(comboBox, yRangeItems, CStr(_rosePlot.Ex.YMin))
-        Me.SetScaleComboBox2(comboBox)
-        comboBox = Me.GetSeriesComboBox2()
+        Me.ScaleComboBox2 = comboBox
+        comboBox = Me.SeriesComboBox2
         Me.SetComboBoxText(comboBox, yRangeItems, CStr(_rosePlot.Ex.YMax))
-        Me.SetSeriesComboBox2(comboBox)
-        optionCheck = Me.GetMainCheckBox()
+        Me.SeriesComboBox2 = comboBox
+        optionCheck = Me.MainCheckBox
         Me.BindCheckToState(optionCheck, _rosePlot.Ex.YIntsOnly)
-        Me.SetMainCheckBox(optionCheck)
-        actionButton = Me.GetRunButton()
+        Me.MainCheckBox = optionCheck
+        actionButton = Me.RunButton
         Me.WireButtonClick(actionButton)
-        Me.SetRunButton(actionButton)
+        Me.RunButton = actionButton
         ' This block runs only while _handlersActive is False. When the flag is True it is
         ' skipped, and the radios and tool panel keep their current state. Ex.Custom 0 checks the
         ' log radio and disables the tool panel. Ex.Custom 1 checks the linear radio and enables
@@ -754,35 +754,35 @@ Partial Public NotInheritable Class RosePlotFrm
             ' Ex.Custom. That way, loading the stored value does not run HandleExCustomChecked. If
             ' this line moved above the Select Case, the load itself would fire the handler and
             ' act as if the user had switched the radio.
-            AddHandler Me.GetLogRadio().CheckedChanged, AddressOf Me.HandleExCustomChecked
+            AddHandler Me.LogRadio.CheckedChanged, AddressOf Me.HandleExCustomChecked
         End If
-        actionButton = Me.GetButton2()
+        actionButton = Me.Button2
         Me.WireButtonClick(actionButton)
-        Me.SetButton2(actionButton)
-        actionButton = Me.GetButton12()
+        Me.Button2 = actionButton
+        actionButton = Me.Button12
         Me.WireButtonClick(actionButton)
-        Me.SetButton12(actionButton)
-        actionButton = Me.GetButton5()
+        Me.Button12 = actionButton
+        actionButton = Me.Button5
         Me.WireButtonClick(actionButton)
-        Me.SetButton52(actionButton)
-        actionButton = Me.GetButton4()
+        Me.Button52 = actionButton
+        actionButton = Me.Button4
         Me.WireButtonClick(actionButton)
-        Me.SetButton42(actionButton)
+        Me.Button42 = actionButton
         actionButton = Me.ButtonNC4()
         Me.WireButtonClick(actionButton)
-        Me.ButtonNC4(actionButton)
+        Me.ButtonNC4 = actionButton
         actionButton = Me.ButtonNC3()
         Me.WireButtonClick(actionButton)
-        Me.ButtonNC3(actionButton)
-        actionButton = Me.GetButtonSlot37()
+        Me.ButtonNC3 = actionButton
+        actionButton = Me.ButtonSlot37
         Me.WireButtonClick(actionButton)
-        Me.SetButtonSlot37(actionButton)
-        actionButton = Me.GetButtonSlot36()
+        Me.ButtonSlot37 = actionButton
+        actionButton = Me.ButtonSlot36
         Me.WireButtonClick(actionButton)
-        Me.SetButtonSlot36(actionButton)
-        spinBox = Me.get_SpinBox01()
+        Me.ButtonSlot36 = actionButton
+        spinBox = Me.SpinBox01
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.Transparency)
-        Me.set_SpinBox01(spinBox)
+        Me.SpinBox01 = spinBox
         Dim groupColorSourceItems As String = StringTable.ReadString(338732)
         Dim textColorSourceItems As String = StringTable.ReadString(60469)
         ' The width source list begins with the value of _statusText, so its text depends on that
@@ -806,58 +806,58 @@ Partial Public NotInheritable Class RosePlotFrm
         End Select
         Dim entryDirectionItems As String = StringTable.ReadString(61168)
         Dim columnCountItems As String = StringTable.ReadString(61201)
-        comboBox = Me.GetComboBox58()
+        comboBox = Me.ComboBox58
         Me.SetComboBoxIndex(comboBox, symbolDisplayItems, _rosePlot.Legend.GLabSymDisplayType)
-        Me.SetComboBox59(comboBox)
-        comboBox = Me.GetComboBox54()
+        Me.ComboBox59 = comboBox
+        comboBox = Me.ComboBox54
         Me.SetComboBoxIndex(comboBox, symbolSizeItems, _rosePlot.Legend.GLabUseActualSymSize)
-        Me.SetComboBox55(comboBox)
+        Me.ComboBox55 = comboBox
         comboBox = Me.ComboBoxNC2()
         Me.SetComboBoxIndex(comboBox, displayAsSquaresItems, _rosePlot.Legend.SLabDisplayAsSquares)
-        Me.ComboBoxNC2(comboBox)
+        Me.ComboBoxNC2 = comboBox
         comboBox = Me.ComboBoxNC1()
         Me.SetComboBoxIndex(comboBox, symbolSizeItems, _rosePlot.Legend.SLabUseActualSymSize)
-        Me.ComboBoxNC1(comboBox)
+        Me.ComboBoxNC1 = comboBox
         comboBox = Me.GetComboBox9()
         Me.SetComboBoxIndex(comboBox, labelOrderItems, _rosePlot.Legend.TLab(1).LabelOrder)
-        Me.SetComboBox9(comboBox)
+        Me.ComboBox9 = comboBox
         textBox = Me.GetTextBox1()
         Me.SetTextBoxText(1, textBox, _rosePlot.Legend.TLab(1).CombiningText)
-        Me.SetTextBox12(textBox)
-        comboBox = Me.GetComboBox74()
+        Me.TextBox12 = textBox
+        comboBox = Me.ComboBox74
         Me.SetComboBoxIndex(comboBox, columnCountItems, _rosePlot.Legend.NumColumns)
-        Me.SetComboBox75(comboBox)
-        comboBox = Me.GetComboBox80()
+        Me.ComboBox75 = comboBox
+        comboBox = Me.ComboBox80
         Me.SetComboBoxIndex(comboBox, entryDirectionItems, _rosePlot.Legend.EntryDirection)
-        Me.SetComboBox81(comboBox)
-        comboBox = Me.GetComboBox50()
+        Me.ComboBox81 = comboBox
+        comboBox = Me.ComboBox50
         Me.SetComboBoxIndex(comboBox, vertSpacingItems, _rosePlot.Legend.VertSpacingType)
-        Me.SetComboBox512(comboBox)
-        comboBox = Me.GetComboBox01()
+        Me.ComboBox512 = comboBox
+        comboBox = Me.ComboBox01
         Me.SetComboBoxIndex(comboBox, groupColorSourceItems, _rosePlot.Legend.GLabColorSource)
-        Me.SetComboBox01(comboBox)
-        comboBox = Me.GetComboBoxSlot26()
+        Me.ComboBox01 = comboBox
+        comboBox = Me.ComboBoxSlot26
         Me.SetComboBoxIndex(comboBox, textColorSourceItems, _rosePlot.Legend.TLabColorSource)
-        Me.SetComboBoxSlot26(comboBox)
-        comboBox = Me.GetComboBoxSlot22()
+        Me.ComboBoxSlot26 = comboBox
+        comboBox = Me.ComboBoxSlot22
         Me.SetComboBoxIndex(comboBox, widthSourceItems, _rosePlot.Legend.TLabWidthSource)
-        Me.SetComboBoxSlot22(comboBox)
+        Me.ComboBoxSlot22 = comboBox
         comboBox = Me.GetComboBox8()
         Me.SetComboBoxIndex(comboBox, showSymbolItems, _rosePlot.Legend.TLab(1).ShowSymbols)
-        Me.SetComboBox8(comboBox)
-        comboBox = Me.GetPlotTypeCombo()
+        Me.ComboBox8 = comboBox
+        comboBox = Me.PlotTypeCombo
         Me.SetComboBoxIndex(comboBox, textColorSourceItems, _rosePlot.Legend.VLabColorSource)
-        Me.SetPlotTypeCombo(comboBox)
+        Me.PlotTypeCombo = comboBox
         comboBox = Me.ComboBoxNC4()
         Me.SetComboBoxIndex(comboBox, widthSourceItems, _rosePlot.Legend.VLabWidthSource)
-        Me.ComboBoxNC4(comboBox)
+        Me.ComboBoxNC4 = comboBox
         comboBox = Me.ComboBoxNC3()
         Me.SetComboBoxIndex(comboBox, sizeColorSourceItems, _rosePlot.Legend.SLabColorSource)
-        Me.ComboBoxNC3(comboBox)
+        Me.ComboBoxNC3 = comboBox
         Dim activeOnlyItems As String = StringTable.ReadString(61312)
-        comboBox = Me.GetFontComboBox()
+        comboBox = Me.FontComboBox
         Me.SetComboBoxIndex(comboBox, activeOnlyItems, _rosePlot.Legend.ActiveOnlyIfMultiGroups)
-        Me.SetFontComboBox(comboBox)
+        Me.FontComboBox = comboBox
         ' A width source of 0 disables the matching width panel, and any other value enables it.
         ' TLab controls PanelSlot16 and VLab controls PanelNC13. The state follows the stored
         ' value at load, not later edits.
@@ -873,69 +873,69 @@ Partial Public NotInheritable Class RosePlotFrm
         End If
         spinBox = Me.GetSpinBox102()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.GLab(1).VerticalSpace)
-        Me.SetSpinBox103(spinBox)
+        Me.SpinBox103 = spinBox
         spinBox = Me.GetSpinBox1()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.TLab(1).VerticalSpace)
-        Me.SetSpinBox1(spinBox)
+        Me.SpinBox1 = spinBox
         spinBox = Me.SpinBoxNC2()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.VLab(1).VerticalSpace)
-        Me.SpinBoxNC2(spinBox)
+        Me.SpinBoxNC2 = spinBox
         spinBox = Me.GetSpinBoxSlot41()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.SLab(1).VerticalSpace)
-        Me.SetSpinBoxSlot41(spinBox)
+        Me.SpinBoxSlot41 = spinBox
         ' Elements 0 and 1 of GLab and SLab are loaded into separate symbol size boxes. TLab and
         ' VLab do the same for width and length, so both slots are edited on this page.
-        spinBox = Me.GetSpinBox04()
+        spinBox = Me.SpinBox04
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.GLab(0).SymbolSize)
-        Me.SetSpinBox04(spinBox)
+        Me.SpinBox04 = spinBox
         spinBox = Me.GetThirdSpinBox()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.GLab(1).SymbolSize)
-        Me.SetThirdSpinBox(spinBox)
+        Me.ThirdSpinBox = spinBox
         spinBox = Me.SpinBoxNC1()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.SLab(0).SymbolSize)
-        Me.SpinBoxNC1(spinBox)
+        Me.SpinBoxNC1 = spinBox
         spinBox = Me.GetSpinBoxSlot45()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.SLab(1).SymbolSize)
-        Me.SetSpinBoxSlot45(spinBox)
-        spinBox = Me.GetSpinBoxSlot17()
+        Me.SpinBoxSlot45 = spinBox
+        spinBox = Me.SpinBoxSlot17
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.TLab(0).Width)
-        Me.SetSpinBoxSlot17(spinBox)
+        Me.SpinBoxSlot17 = spinBox
         spinBox = Me.GetSpinBoxSlot03()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.TLab(1).Width)
-        Me.SetSpinBoxSlot03(spinBox)
-        spinBox = Me.GetSpinBoxSlot19()
+        Me.SpinBoxSlot03 = spinBox
+        spinBox = Me.SpinBoxSlot19
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.TLab(0).Length)
-        Me.SetSpinBoxSlot19(spinBox)
+        Me.SpinBoxSlot19 = spinBox
         spinBox = Me.GetSpinBox2()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.TLab(1).Length)
-        Me.SetSpinBoxSlot01(spinBox)
+        Me.SpinBoxSlot01 = spinBox
         spinBox = Me.SpinBoxNC5()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.VLab(0).Width)
-        Me.SpinBoxNC5(spinBox)
+        Me.SpinBoxNC5 = spinBox
         spinBox = Me.SpinBoxNC6()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.VLab(0).Length)
-        Me.SpinBoxNC6(spinBox)
+        Me.SpinBoxNC6 = spinBox
         spinBox = Me.SpinBoxNC4()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.VLab(1).Width)
-        Me.SpinBoxNC4(spinBox)
+        Me.SpinBoxNC4 = spinBox
         spinBox = Me.SpinBoxNC3()
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.VLab(1).Length)
-        Me.SpinBoxNC3(spinBox)
+        Me.SpinBoxNC3 = spinBox
         textBox = Me.GetTextBox12()
         Me.SetTextBoxText(1, textBox, _rosePlot.Legend.GLab(1).Title.Text)
-        Me.SetTextBox1(textBox)
+        Me.TextBox1 = textBox
         textBox = Me.GetTextBox2()
         Me.SetTextBoxText(1, textBox, _rosePlot.Legend.TLab(1).Title.Text)
-        Me.SetTextBox2(textBox)
+        Me.TextBox2 = textBox
         textBox = Me.TextBoxNC1()
         Me.SetTextBoxText(1, textBox, _rosePlot.Legend.VLab(1).Title.Text)
-        Me.TextBoxNC1(textBox)
+        Me.TextBoxNC1 = textBox
         textBox = Me.GetTextBoxSlot38()
         Me.SetTextBoxText(1, textBox, _rosePlot.Legend.SLab(1).Title.Text)
-        Me.SetTextBoxSlot38(textBox)
+        Me.TextBoxSlot38 = textBox
         textBox = Me.GetTextBox06()
         Me.SetTextBoxText(1, textBox, _rosePlot.Legend.GLab(1).TxT.Text)
-        Me.SetTextBox06(textBox)
+        Me.TextBox06 = textBox
         ' The combining text list also depends on the sheet option, but this one is matched by
         ' text. TLab(1).TxT.Text is shown against the On list or the Off list, whichever applies
         ' at load time.
@@ -947,171 +947,171 @@ Partial Public NotInheritable Class RosePlotFrm
         End Select
         comboBox = Me.GetComboBoxSlot08()
         Me.SetComboBoxText(comboBox, combineTextItems, _rosePlot.Legend.TLab(1).TxT.Text)
-        Me.SetComboBoxSlot08(comboBox)
+        Me.ComboBoxSlot08 = comboBox
         textBox = Me.TextBoxNC2()
         Me.SetTextBoxText(1, textBox, _rosePlot.Legend.VLab(1).TxT.Text)
-        Me.TextBoxNC2(textBox)
+        Me.TextBoxNC2 = textBox
         textBox = Me.GetTextBoxSlot48()
         Me.SetTextBoxText(1, textBox, _rosePlot.Legend.SLab(1).TxT.Text)
-        Me.SetTextBoxSlot48(textBox)
+        Me.TextBoxSlot48 = textBox
         optionCheck = Me.GetCheckBox02()
-        extraPanel = Me.GetPanel07()
+        extraPanel = Me.Panel07
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.GLab(1).CustomFont)
-        Me.SetPanel07(extraPanel)
-        Me.SetCheckBox02(optionCheck)
+        Me.Panel07 = extraPanel
+        Me.CheckBox02 = optionCheck
         optionCheck = Me.GetCheckBox01()
-        extraPanel = Me.GetPanel08()
+        extraPanel = Me.Panel08
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.GLab(1).CustomLabel)
-        Me.SetPanel08(extraPanel)
-        Me.SetCheckBox01(optionCheck)
+        Me.Panel08 = extraPanel
+        Me.CheckBox01 = optionCheck
         optionCheck = Me.GetCheckBox03()
-        extraPanel = Me.GetPanel06()
+        extraPanel = Me.Panel06
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.GLab(1).CustomLayout)
-        Me.SetPanel06(extraPanel)
-        Me.SetCheckBox03(optionCheck)
+        Me.Panel06 = extraPanel
+        Me.CheckBox03 = optionCheck
         optionCheck = Me.GetCheckBox62()
-        extraPanel = Me.GetPanel64()
+        extraPanel = Me.Panel64
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.GLab(1).CustomSize)
-        Me.SetPanel65(extraPanel)
-        Me.SetCheckBox63(optionCheck)
+        Me.Panel65 = extraPanel
+        Me.CheckBox63 = optionCheck
         optionCheck = Me.GetCheckBox4()
-        extraPanel = Me.GetPanel8()
+        extraPanel = Me.panel8
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.TLab(1).ShowByGroups)
-        Me.SetPanel8(extraPanel)
-        Me.SetCheckBox4(optionCheck)
+        Me.panel8 = extraPanel
+        Me.CheckBox4 = optionCheck
         optionCheck = Me.GetCheckBoxSlot13()
-        extraPanel = Me.GetPanelSlot06()
+        extraPanel = Me.PanelSlot06
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.TLab(1).CustomFont)
-        Me.SetPanelSlot06(extraPanel)
-        Me.SetCheckBoxSlot13(optionCheck)
+        Me.PanelSlot06 = extraPanel
+        Me.CheckBoxSlot13 = optionCheck
         optionCheck = Me.GetCheckBoxSlot12()
-        extraPanel = Me.GetPanelSlot04()
+        extraPanel = Me.PanelSlot04
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.TLab(1).CustomLayout)
-        Me.SetPanelSlot04(extraPanel)
-        Me.SetCheckBoxSlot12(optionCheck)
+        Me.PanelSlot04 = extraPanel
+        Me.CheckBoxSlot12 = optionCheck
         optionCheck = Me.GetCheckBoxSlot11()
-        extraPanel = Me.GetPanelSlot02()
+        extraPanel = Me.PanelSlot02
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.TLab(1).CustomWidth)
-        Me.SetPanelSlot02(extraPanel)
-        Me.SetCheckBoxSlot11(optionCheck)
+        Me.PanelSlot02 = extraPanel
+        Me.CheckBoxSlot11 = optionCheck
         optionCheck = Me.GetCheckBoxSlot10()
-        extraPanel = Me.GetPanel122()
+        extraPanel = Me.Panel122
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.TLab(1).CustomLength)
-        Me.SetPanel122(extraPanel)
-        Me.SetCheckBoxSlot10(optionCheck)
+        Me.Panel122 = extraPanel
+        Me.CheckBoxSlot10 = optionCheck
         optionCheck = Me.CheckBoxNC7()
         extraPanel = Me.PanelNC11()
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.VLab(1).CustomFont)
-        Me.PanelNC11(extraPanel)
-        Me.CheckBoxNC7(optionCheck)
+        Me.PanelNC11 = extraPanel
+        Me.CheckBoxNC7 = optionCheck
         optionCheck = Me.CheckBoxNC6()
         extraPanel = Me.PanelNC10()
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.VLab(1).CustomLayout)
-        Me.PanelNC10(extraPanel)
-        Me.CheckBoxNC6(optionCheck)
+        Me.PanelNC10 = extraPanel
+        Me.CheckBoxNC6 = optionCheck
         optionCheck = Me.CheckBoxNC5()
         extraPanel = Me.PanelNC9()
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.VLab(1).CustomWidth)
-        Me.PanelNC9(extraPanel)
-        Me.CheckBoxNC5(optionCheck)
+        Me.PanelNC9 = extraPanel
+        Me.CheckBoxNC5 = optionCheck
         optionCheck = Me.CheckBoxNC4()
         extraPanel = Me.PanelNC8()
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.VLab(1).CustomLength)
-        Me.PanelNC8(extraPanel)
-        Me.CheckBoxNC4(optionCheck)
+        Me.PanelNC8 = extraPanel
+        Me.CheckBoxNC4 = optionCheck
         optionCheck = Me.GetCheckBoxSlot55()
-        extraPanel = Me.GetPanelSlot51()
+        extraPanel = Me.PanelSlot51
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.SLab(1).CustomFont)
-        Me.SetPanelSlot51(extraPanel)
-        Me.CheckBoxNC8(optionCheck)
+        Me.PanelSlot51 = extraPanel
+        Me.CheckBoxNC8 = optionCheck
         optionCheck = Me.GetCheckBoxSlot54()
-        extraPanel = Me.GetPanelSlot49()
+        extraPanel = Me.PanelSlot49
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.SLab(1).CustomLayout)
-        Me.SetPanelSlot49(extraPanel)
-        Me.SetCheckBoxSlot54(optionCheck)
+        Me.PanelSlot49 = extraPanel
+        Me.CheckBoxSlot54 = optionCheck
         optionCheck = Me.GetCheckBoxSlot47()
-        extraPanel = Me.GetPanelSlot44()
+        extraPanel = Me.PanelSlot44
         Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.SLab(1).CustomSize)
-        Me.SetPanelSlot44(extraPanel)
-        Me.SetCheckBoxSlot47(optionCheck)
+        Me.PanelSlot44 = extraPanel
+        Me.CheckBoxSlot47 = optionCheck
         ' The legend's inner margins and outer margins each use indices 0 to 3 in order. Each spin
         ' box stays tied to its own index.
-        spinBox = Me.GetSpinBox48()
+        spinBox = Me.SpinBox48
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.MarginInside(0))
-        Me.SetSpinBox49(spinBox)
-        spinBox = Me.GetSpinBox46()
+        Me.SpinBox49 = spinBox
+        spinBox = Me.SpinBox46
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.MarginInside(1))
-        Me.SetSpinBox47(spinBox)
-        spinBox = Me.GetSpinBox44()
+        Me.SpinBox47 = spinBox
+        spinBox = Me.SpinBox44
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.MarginInside(2))
-        Me.SetSpinBox45(spinBox)
-        spinBox = Me.GetSpinBox422()
+        Me.SpinBox45 = spinBox
+        spinBox = Me.SpinBox422
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.MarginInside(3))
-        Me.SetSpinBox43(spinBox)
-        spinBox = Me.GetSpinBox40()
+        Me.SpinBox43 = spinBox
+        spinBox = Me.SpinBox40
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.MarginInsideBetweenColumns)
-        Me.SetSpinBox412(spinBox)
-        spinBox = Me.GetSpinBox72()
+        Me.SpinBox412 = spinBox
+        spinBox = Me.SpinBox72
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.MarginInsideBetweenSymText)
-        Me.SetSpinBox73(spinBox)
-        spinBox = Me.GetSpinBox106()
+        Me.SpinBox73 = spinBox
+        spinBox = Me.SpinBox106
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.MarginBetweenRowSections)
-        Me.SetSpinBox107(spinBox)
-        spinBox = Me.GetFirstSpinBox()
+        Me.SpinBox107 = spinBox
+        spinBox = Me.FirstSpinBox
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.Margin(0))
-        Me.SetFirstSpinBox(spinBox)
-        spinBox = Me.GetSpinBox24()
+        Me.FirstSpinBox = spinBox
+        spinBox = Me.SpinBox24
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.Margin(1))
-        Me.SetSpinBox25(spinBox)
-        spinBox = Me.GetSpinBox30()
+        Me.SpinBox25 = spinBox
+        spinBox = Me.SpinBox30
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.Margin(2))
-        Me.SetSpinBox31(spinBox)
-        spinBox = Me.GetSpinBox36()
+        Me.SpinBox31 = spinBox
+        spinBox = Me.SpinBox36
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.Margin(3))
-        Me.SetSpinBox37(spinBox)
-        spinBox = Me.GetSpinBox10()
+        Me.SpinBox37 = spinBox
+        spinBox = Me.SpinBox10
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.SpacingAfter)
-        Me.SetSpinBox11(spinBox)
-        spinBox = Me.GetSpinBox14()
+        Me.SpinBox11 = spinBox
+        spinBox = Me.SpinBox14
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.SpacingBefore)
-        Me.SetSpinBox15(spinBox)
-        spinBox = Me.get_SpinBox03()
+        Me.SpinBox15 = spinBox
+        spinBox = Me.SpinBox03
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.ShiftV)
-        Me.set_SpinBox03(spinBox)
-        spinBox = Me.get_SpinBox02()
+        Me.SpinBox03 = spinBox
+        spinBox = Me.SpinBox02
         Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.ShiftH)
-        Me.set_SpinBox02(spinBox)
+        Me.SpinBox02 = spinBox
         ' These four text boxes are always cleared to empty text rather than loaded from the plot
         ' settings. They start blank on each load.
         Me.UpdateLegendSymbols()
         textBox = Me.GetFourthTextBox()
         Me.SetTextBoxText(0, textBox, "")
-        Me.SetFourthTextBox(textBox)
+        Me.FourthTextBox = textBox
         textBox = Me.GetSecondTextBox()
         Me.SetTextBoxText(0, textBox, "")
-        Me.SetSecondTextBox(textBox)
+        Me.SecondTextBox = textBox
         textBox = Me.GetThirdTextBox()
         Me.SetTextBoxText(0, textBox, "")
-        Me.SetThirdTextBox(textBox)
+        Me.ThirdTextBox = textBox
         textBox = Me.GetFirstTextBox()
         Me.SetTextBoxText(0, textBox, "")
-        Me.SetFirstTextBox(textBox)
+        Me.FirstTextBox = textBox
         Me.PopulateLineList(0)
-        dropButton = Me.GetSplitButton()
+        dropButton = Me.SplitButton
         Me.InitLineGroupButton(dropButton, _rosePlot.Line(1).Line)
-        Me.SetSplitButton(dropButton)
+        Me.SplitButton = dropButton
         ' Only PlotWidth = 1 collapses the panel. A value of 0 or any other value, for example 2,
         ' gives isCollapsed False.
         Dim isCollapsed As Boolean = GlobalSettings.PlotWidth = 1
         actionButton = Me.GetOkButton()
-        extraPanel = Me.GetCurvedPanel()
-        optionPanel = Me.GetOptionsPanel()
+        extraPanel = Me.CurvedPanel
+        optionPanel = Me.OptionsPanel
         Dim mainSplit As SplitContainer = Me.GetMainSplitContainer2()
         ChartHelpers.TogglePanelCollapse(isCollapsed, actionButton, extraPanel, optionPanel, mainSplit)
-        Me.SetMainSplitContainer2(mainSplit)
-        Me.SetOptionsPanel2(optionPanel)
-        Me.SetCurvedPanel(extraPanel)
-        Me.SetOkButton2(actionButton)
+        Me.MainSplitContainer2 = mainSplit
+        Me.OptionsPanel2 = optionPanel
+        Me.CurvedPanel = extraPanel
+        Me.OkButton2 = actionButton
         ' The icon is chosen by a separate test on the same setting. A value of 0 shows
         ' Panel_Expand_Dark, and any other value, including 1, shows Panel_Collapse_Dark. If the
         ' meaning of PlotWidth changes, keep this test and the collapse test above in step.

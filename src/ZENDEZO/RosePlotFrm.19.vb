@@ -58,7 +58,7 @@ Partial Public NotInheritable Class RosePlotFrm
 		Next Ctrl
 
 		'------------------------------------------------------------------------------------
-		For Each Page As TabPage In GetMainTabControl().TabPages
+		For Each Page As TabPage In MainTabControl.TabPages
 			For Each Ctrl As Control In Page.Controls
 				If TypeOf Ctrl Is PanelLabelTop Then
 					I = SeriesModule.ParseIntegerField(Ctrl.Name)
@@ -83,9 +83,9 @@ Partial Public NotInheritable Class RosePlotFrm
 		Spl = CType(CType(e.Argument(0), LegendStructures.RosePlotType).Clone(), LegendStructures.RosePlotType)
 		Ex = CType(CType(e.Argument(1), LegendStructures.RosePlotInType).Clone(), LegendStructures.RosePlotInType)
 
-		Dim Worker As BackgroundWorker = GetPlotWorker()
+		Dim Worker As BackgroundWorker = PlotWorker
 		RosePlotRenderer.BuildRosePlot(Ex, Spl, Worker)
-		SetPlotWorker(Worker)
+		PlotWorker = Worker
 
 	End Sub
 
@@ -98,9 +98,9 @@ Partial Public NotInheritable Class RosePlotFrm
 			If _handlersActive = True Then
 				' The image is not loaded while the form is minimized.
 				If Me.WindowState <> FormWindowState.Minimized Then
-					Dim Picture As PictureBox = GetPlotPictureBox()
+					Dim Picture As PictureBox = PlotPictureBox
 					ChartHelpers.LoadImageFile(Input.SPL.MetaFileName, Picture)
-					SetPlotPictureBox(CType(Picture, PictureBoxNC))
+					PlotPictureBox = CType(Picture, PictureBoxNC)
 				End If
 			End If
 			' Counts finished runs that were not cancelled.
@@ -220,7 +220,7 @@ Partial Public NotInheritable Class RosePlotFrm
 				' Clear the pending flag before starting, because this run already includes every
 				' change made so far.
 				_counterR = 0
-				GetPlotWorker().RunWorkerAsync(New Object() {_rosePlot, Input})
+				PlotWorker.RunWorkerAsync(New Object() {_rosePlot, Input})
 
 			Else
 				_counterR = 1
@@ -295,9 +295,9 @@ Partial Public NotInheritable Class RosePlotFrm
 	Private Sub InitializeButtons()
 		' Every page's controls are moved into one panel. Each button is linked to its page by the
 		' number in the control names.
-		For Each Page As TabPage In GetMainTabControl().TabPages
+		For Each Page As TabPage In MainTabControl.TabPages
 			For Each Ctrl As Control In Page.Controls
-				GetBottomBlueBorderPanel().Controls.Add(Ctrl)
+				BottomBlueBorderPanel.Controls.Add(Ctrl)
 			Next Ctrl
 		Next Page
 
@@ -310,7 +310,7 @@ Partial Public NotInheritable Class RosePlotFrm
 
 		' Show the initial page. _selectedTabButton must already refer to a button here, because
 		' SelectOrangeButton dereferences it.
-		Me.SelectOrangeButton(GetCloseButton2(), New System.Windows.Forms.MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+		Me.SelectOrangeButton(CloseButton2, New System.Windows.Forms.MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
 	End Sub
 
 	Private Sub SelectOrangeButton(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
@@ -327,7 +327,7 @@ Partial Public NotInheritable Class RosePlotFrm
 
 				' The first pass enables and raises only the first control whose name number
 				' matches. The second pass disables every control with a different number.
-				For Each Ctrl As Control In GetBottomBlueBorderPanel().Controls
+				For Each Ctrl As Control In BottomBlueBorderPanel.Controls
 					Dim CtrlIndex As Integer = SeriesModule.ParseIntegerField(Ctrl.Name)
 					If Index = CtrlIndex Then
 						Ctrl.Enabled = True
@@ -336,7 +336,7 @@ Partial Public NotInheritable Class RosePlotFrm
 					End If
 				Next Ctrl
 
-				For Each Ctrl As Control In GetBottomBlueBorderPanel().Controls
+				For Each Ctrl As Control In BottomBlueBorderPanel.Controls
 					Dim CtrlIndex As Integer = SeriesModule.ParseIntegerField(Ctrl.Name)
 					If Index <> CtrlIndex Then
 						Ctrl.Enabled = False
@@ -369,7 +369,7 @@ Partial Public NotInheritable Class RosePlotFrm
 									' A neighbour counts only if its edge is within one axis-line
 									' height of the selected button. The key is consumed even when
 									' no neighbour is found.
-									If Comp.Bottom <= _selectedTabButton.Top And Comp.Bottom >= _selectedTabButton.Top - GetXAxisLine().Height Then
+									If Comp.Bottom <= _selectedTabButton.Top And Comp.Bottom >= _selectedTabButton.Top - XAxisLine.Height Then
 										SelectOrangeButton(Comp, New System.Windows.Forms.MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
 										Comp.Focus()
 										Exit For
@@ -381,7 +381,7 @@ Partial Public NotInheritable Class RosePlotFrm
 						For Each Comp As Control In GetNcPanel().Controls
 							If Comp IsNot _selectedTabButton And Comp.Visible Then
 								If TypeOf Comp Is ButtonOrange Then
-									If Comp.Top >= _selectedTabButton.Bottom And Comp.Top <= _selectedTabButton.Bottom + GetXAxisLine().Height Then
+									If Comp.Top >= _selectedTabButton.Bottom And Comp.Top <= _selectedTabButton.Bottom + XAxisLine.Height Then
 										SelectOrangeButton(Comp, New System.Windows.Forms.MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
 										Comp.Focus()
 										Exit For
@@ -396,7 +396,7 @@ Partial Public NotInheritable Class RosePlotFrm
 			' When PlotWidth is 0, Tab moves from OK to the secondary button instead of following
 			' the normal tab order.
 			If GlobalSettings.PlotWidth = 0 Then
-				GetSecondaryActionButton().Focus()
+				SecondaryActionButton.Focus()
 				DoneMenuKey = True
 			End If
 		End If
@@ -411,13 +411,13 @@ Partial Public NotInheritable Class RosePlotFrm
 	Private Sub ActivateNcButton(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
 		Dim Target As Button = GetOkButton()
 		ChartHelpers.ApplyToggleButtonStyle(True, Target)
-		SetOkButton2(CType(Target, ButtonNC))
+		OkButton2 = CType(Target, ButtonNC)
 	End Sub
 
 	Private Sub DeactivateNcButton(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
 		Dim Target As Button = GetOkButton()
 		ChartHelpers.ApplyToggleButtonStyle(False, Target)
-		SetOkButton2(CType(Target, ButtonNC))
+		OkButton2 = CType(Target, ButtonNC)
 	End Sub
 #End Region
 

@@ -37,21 +37,21 @@ Partial Public NotInheritable Class RosePlotFrm
         Input.SPL.Formtype = _drawOrderCount
         System.Windows.Forms.Cursor.Current = Windows.Forms.Cursors.WaitCursor
 
-        GetShowValuesCheckBox().Checked = GlobalSettings.ShowLegend
+        ShowValuesCheckBox.Checked = GlobalSettings.ShowLegend
         buttonNc1.Visible = (GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test)
 
         Dim showLegend As Boolean = GlobalSettings.ShowLegend
-        Dim plotPicture As PictureBox = GetPlotPictureBox()
+        Dim plotPicture As PictureBox = PlotPictureBox
         Call ChartHelpers.ApplyPictureDisplayMode(showLegend, plotPicture, 0)
-        SetPlotPictureBox(plotPicture)
+        PlotPictureBox = plotPicture
 
-        Dim chartPanel As Panel = GetChartPanel3()
-        Dim plotButton As RenlevoControls.ButtonOrange = GetPlotButton()
-        Dim aboutItem As ToolStripMenuItem = GetAboutMenuItem()
+        Dim chartPanel As Panel = ChartPanel3
+        Dim plotButton As RenlevoControls.ButtonOrange = Me.PlotButton
+        Dim aboutItem As ToolStripMenuItem = AboutMenuItem
         Call CurveFitting.AddVideoMenuItems(chartPanel, plotButton, aboutItem)
-        SetAboutMenuItem(aboutItem)
-        SetPlotButton(plotButton)
-        SetChartPanel2(chartPanel)
+        AboutMenuItem = aboutItem
+        Me.PlotButton = plotButton
+        ChartPanel2 = chartPanel
 
         Select Case Input.SPL.GraphicsInitType
             Case 0
@@ -111,7 +111,7 @@ Partial Public NotInheritable Class RosePlotFrm
         Call AxisHelper.LoadReferenceStringsLegend(_rosePlot.Axis, Input.SPL.Labels)
         ' This must come after the Select because it copies the visibility that the chosen case
         ' gave ButtonOrange2.
-        GetTitleLine2().Visible = GetButtonOrange2().Visible
+        TitleLine2.Visible = GetButtonOrange2().Visible
 
         Select Case GlobalSettings.CurrentSheetOptions
             Case GlobalSettings.GlobalSettingsRecord.Off
@@ -145,11 +145,11 @@ Partial Public NotInheritable Class RosePlotFrm
             ' True below, so a later load of the same instance skips it.
             _counterO = ImageFactory.IR(605)
             _counterN = _counterO
-            GetMainSplitContainer().SplitterDistance = _counterO
-            GetSecondarySplitContainer().SplitterDistance = ImageFactory.IR(117)
-            GetMainSplitContainer().IsSplitterFixed = False
+            MainSplitContainer.SplitterDistance = _counterO
+            SecondarySplitContainer.SplitterDistance = ImageFactory.IR(117)
+            MainSplitContainer.IsSplitterFixed = False
             ' Only the secondary splitter is fixed. The two main splitters stay movable.
-            GetSecondarySplitContainer().IsSplitterFixed = True
+            SecondarySplitContainer.IsSplitterFixed = True
             GetMainSplitContainer2().IsSplitterFixed = False
             GetMainSplitContainer2().Panel1MinSize = GlobalSettings.DefaultUpdateCheckDays
             ' A zero minimum lets panel 2 of MainSplitContainer2 collapse completely.
@@ -157,8 +157,8 @@ Partial Public NotInheritable Class RosePlotFrm
 
             'Set up graph box size
             If GlobalSettings.CurrentUserInfo.InteractivePictureBox Then
-                GetOutlineShape().Location = New System.Drawing.Point(ImageFactory.IR(GetOutlineShape().Left), ImageFactory.[Get](GetOutlineShape().Top) + 1)
-                GetOutlineShape().Size = New System.Drawing.Size(ImageFactory.IR(GetOutlineShape().Width), ImageFactory.[Get](GetOutlineShape().Height))
+                OutlineShape.Location = New System.Drawing.Point(ImageFactory.IR(OutlineShape.Left), ImageFactory.[Get](OutlineShape.Top) + 1)
+                OutlineShape.Size = New System.Drawing.Size(ImageFactory.IR(OutlineShape.Width), ImageFactory.[Get](OutlineShape.Height))
                 Call ImageFactory.SetFormHeight(Me, GetComboBoxSlot048().Height + 2)
             End If
 

@@ -29,73 +29,73 @@ Partial Public NotInheritable Class RosePlotFrm
         Dim pnl, subPnl As Control
 
         'IDs for Background Frame
-        If nc = GetGridCheckBox().Name Then
-            chk = GetGridCheckBox()
-            pnl = GetLegendPanel()
+        If nc = GridCheckBox.Name Then
+            chk = GridCheckBox
+            pnl = LegendPanel
             ' The checkbox state sets the stored flag and the enabled state of pnl together, so
             ' the two stay in step.
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.PD.ShowBackgroundFrame)
             ' pnl and chk are passed back through their setters after the toggle. These casts need
             ' PanelNC and CheckBoxNC instances and throw otherwise.
-            Call SetLegendPanel2(CType(pnl, PanelNC))
-            Call SetGridCheckBox(CType(chk, CheckBoxNC))
+            LegendPanel2 = CType(pnl, PanelNC)
+            GridCheckBox = CType(chk, CheckBoxNC)
 
             'ID for Background Fill
-        ElseIf nc = GetLabelsCheckBox().Name Then
-            chk = GetLabelsCheckBox()
-            pnl = GetFooterPanel()
+        ElseIf nc = LabelsCheckBox.Name Then
+            chk = LabelsCheckBox
+            pnl = FooterPanel
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.PD.ShowBackgroundFill)
-            Call SetFooterPanel2(CType(pnl, PanelNC))
-            Call SetLabelsCheckBox(CType(chk, CheckBoxNC))
+            FooterPanel2 = CType(pnl, PanelNC)
+            LabelsCheckBox = CType(chk, CheckBoxNC)
 
             'ID for Interior Fill
-        ElseIf nc = GetAxesCheckBox().Name Then
-            chk = GetAxesCheckBox()
-            pnl = GetInnerPanel()
+        ElseIf nc = AxesCheckBox.Name Then
+            chk = AxesCheckBox
+            pnl = InnerPanel
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.PD.ShowInteriorFill)
-            Call SetInnerPanel(CType(pnl, PanelNC))
-            Call SetAxesCheckBox(CType(chk, CheckBoxNC))
+            InnerPanel = CType(pnl, PanelNC)
+            AxesCheckBox = CType(chk, CheckBoxNC)
 
             'ID for Legend
-        ElseIf nc = GetCheckBoxSlot028().Name Then
-            chk = GetCheckBoxSlot028()
+        ElseIf nc = CheckBoxSlot028.Name Then
+            chk = CheckBoxSlot028
             ' Only the flag is stored here. This option has no dependent panel to enable or
             ' disable.
             Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Legend.Active)
-            Call SetCheckBoxSlot029(CType(chk, CheckBoxNC))
+            CheckBoxSlot029 = CType(chk, CheckBoxNC)
 
             'IDs for Legend Labels
-        ElseIf nc = GetCheckBox98().Name Then
-            chk = GetCheckBox98()
-            pnl = GetPanel86()
+        ElseIf nc = CheckBox98.Name Then
+            chk = CheckBox98
+            pnl = Panel86
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.Label.Active)
-            Call SetPanel87(CType(pnl, PanelNC))
-            Call SetCheckBox99(CType(chk, CheckBoxNC))
+            Panel87 = CType(pnl, PanelNC)
+            CheckBox99 = CType(chk, CheckBoxNC)
 
             'IDs for Legend Labels2
-        ElseIf nc = GetCheckBox88().Name Then
-            chk = GetCheckBox88()
-            pnl = GetPanel90()
+        ElseIf nc = CheckBox88.Name Then
+            chk = CheckBox88
+            pnl = Panel90
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.Label2.Active)
-            Call SetPanel91(CType(pnl, PanelNC))
-            Call SetCheckBox89(CType(chk, CheckBoxNC))
+            Panel91 = CType(pnl, PanelNC)
+            CheckBox89 = CType(chk, CheckBoxNC)
 
 
             'ID for Legend Frame
-        ElseIf nc = get_CheckBox01().Name Then
-            chk = get_CheckBox01()
-            pnl = get_Panel01()
+        ElseIf nc = CheckBox01.Name Then
+            chk = CheckBox01
+            pnl = Panel01
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.ShowFrame)
-            Call set_Panel01(CType(pnl, PanelNC))
-            Call set_CheckBox01(CType(chk, CheckBoxNC))
+            Panel01 = CType(pnl, PanelNC)
+            CheckBox01 = CType(chk, CheckBoxNC)
 
             'ID for Legend Fill
-        ElseIf nc = get_CheckBox02().Name Then
-            chk = get_CheckBox02()
-            pnl = get_Panel02()
+        ElseIf nc = CheckBox02.Name Then
+            chk = CheckBox02
+            pnl = Panel02
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.ShowFill)
-            Call set_Panel02(CType(pnl, PanelNC))
-            Call set_CheckBox02(CType(chk, CheckBoxNC))
+            Panel02 = CType(pnl, PanelNC)
+            CheckBox02 = CType(chk, CheckBoxNC)
 
             'IDs for Legend Group New Column
         ElseIf nc = GetCheckBox82().Name Then
@@ -107,7 +107,7 @@ Partial Public NotInheritable Class RosePlotFrm
             chk = GetCheckBox82()
             ' Stores NewColumn for the selected group only. No panel depends on this flag.
             Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Legend.GLab(V1).NewColumn)
-            Call SetCheckBox83(CType(chk, CheckBoxNC))
+            CheckBox83 = CType(chk, CheckBoxNC)
 
             'IDs for Legend Title New Column
         ElseIf nc = GetCheckBox7().Name Then
@@ -117,7 +117,7 @@ Partial Public NotInheritable Class RosePlotFrm
             chk = GetCheckBox7()
             ' Stores NewColumn for the selected TLab entry only. No panel depends on this flag.
             Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Legend.TLab(V1).NewColumn)
-            Call SetCheckBox7(CType(chk, CheckBoxNC))
+            CheckBox7 = CType(chk, CheckBoxNC)
 
             'IDs for Legend Variable New Column
         ElseIf nc = CheckBoxNC3().Name Then
@@ -126,7 +126,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _indexesC(CheckedListBox2().SelectedIndex + 1)
             chk = CheckBoxNC3()
             Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Legend.VLab(V1).NewColumn)
-            Call CheckBoxNC3(CType(chk, CheckBoxNC))
+            CheckBoxNC3 = CType(chk, CheckBoxNC)
 
             'IDs for Legend SubTitle New Column
         ElseIf nc = GetCheckBoxSlot43().Name Then
@@ -135,7 +135,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _indexesB(CheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot43()
             Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Legend.SLab(V1).NewColumn)
-            Call SetCheckBoxSlot43(CType(chk, CheckBoxNC))
+            CheckBoxSlot43 = CType(chk, CheckBoxNC)
 
             'IDs for Legend Show Vertical Legend Label Spacing
         ElseIf nc = GetCheckBox104().Name Then
@@ -143,10 +143,10 @@ Partial Public NotInheritable Class RosePlotFrm
             ' group.
             V1 = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
             chk = GetCheckBox104()
-            pnl = GetPanel100()
+            pnl = Panel100
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GLab(V1).ShowVertSpace)
-            Call SetPanel101(CType(pnl, PanelNC))
-            Call SetCheckBox105(CType(chk, CheckBoxNC))
+            Panel101 = CType(pnl, PanelNC)
+            CheckBox105 = CType(chk, CheckBoxNC)
 
             'IDs for Legend Show Vertical Legend Title Spacing
         ElseIf nc = GetCheckBox6().Name Then
@@ -154,10 +154,10 @@ Partial Public NotInheritable Class RosePlotFrm
             ' entry.
             V1 = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBox6()
-            pnl = GetPanel11()
+            pnl = Panel11
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TLab(V1).ShowVertSpace)
-            Call SetPanel11(CType(pnl, PanelNC))
-            Call SetCheckBox6(CType(chk, CheckBoxNC))
+            Panel11 = CType(pnl, PanelNC)
+            CheckBox6 = CType(chk, CheckBoxNC)
 
             'IDs for Legend Show Vertical Legend Variable Spacing
         ElseIf nc = CheckBoxNC2().Name Then
@@ -167,8 +167,8 @@ Partial Public NotInheritable Class RosePlotFrm
             chk = CheckBoxNC2()
             pnl = PanelNC7()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.VLab(V1).ShowVertSpace)
-            Call PanelNC7(CType(pnl, PanelNC))
-            Call CheckBoxNC2(CType(chk, CheckBoxNC))
+            PanelNC7 = CType(pnl, PanelNC)
+            CheckBoxNC2 = CType(chk, CheckBoxNC)
 
             'IDs for Legend Show Vertical SubTitle Group Spacing
         ElseIf nc = GetCheckBoxSlot42().Name Then
@@ -176,29 +176,29 @@ Partial Public NotInheritable Class RosePlotFrm
             ' entry.
             V1 = _indexesB(CheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot42()
-            pnl = GetPanelSlot40()
+            pnl = PanelSlot40
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.SLab(V1).ShowVertSpace)
-            Call SetPanelSlot40(CType(pnl, PanelNC))
-            Call SetCheckBoxSlot42(CType(chk, CheckBoxNC))
+            PanelSlot40 = CType(pnl, PanelNC)
+            CheckBoxSlot42 = CType(chk, CheckBoxNC)
 
             'IDs for Legend Title CustomTitle
         ElseIf nc = GetCheckBox1().Name Then
             V1 = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
             chk = GetCheckBox1()
-            pnl = GetPanel2()
+            pnl = Panel2
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GLab(V1).CustomTitle)
-            Call SetPanel2(CType(pnl, PanelNC))
-            Call SetCheckBox1(CType(chk, CheckBoxNC))
+            Panel2 = CType(pnl, PanelNC)
+            CheckBox1 = CType(chk, CheckBoxNC)
 
             'IDs for Legend Title CustomTitle
         ElseIf nc = GetCheckBox5().Name Then
             ' V2 holds the TLab index for this branch only. Nothing else in the call reads it.
             V2 = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBox5()
-            pnl = GetPanel10()
+            pnl = panel10
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TLab(V2).CustomTitle)
-            Call SetPanel10(CType(pnl, PanelNC))
-            Call SetCheckBox5(CType(chk, CheckBoxNC))
+            panel10 = CType(pnl, PanelNC)
+            CheckBox5 = CType(chk, CheckBoxNC)
 
             'IDs for Legend Title CustomTitle
         ElseIf nc = CheckBoxNC1().Name Then
@@ -207,30 +207,30 @@ Partial Public NotInheritable Class RosePlotFrm
             chk = CheckBoxNC1()
             pnl = PanelNC6()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.VLab(V3).CustomTitle)
-            Call PanelNC6(CType(pnl, PanelNC))
-            Call CheckBoxNC1(CType(chk, CheckBoxNC))
+            PanelNC6 = CType(pnl, PanelNC)
+            CheckBoxNC1 = CType(chk, CheckBoxNC)
 
             'IDs for Legend Title CustomTitle
         ElseIf nc = GetCheckBoxSlot39().Name Then
             ' V4 holds the SLab index for this branch only. Nothing else in the call reads it.
             V4 = _indexesB(CheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot39()
-            pnl = GetPanelSlot35()
+            pnl = PanelSlot35
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.SLab(V4).CustomTitle)
-            Call SetPanelSlot35(CType(pnl, PanelNC))
-            Call SetCheckBoxSlot39(CType(chk, CheckBoxNC))
+            PanelSlot35 = CType(pnl, PanelNC)
+            CheckBoxSlot39 = CType(chk, CheckBoxNC)
 
             'IDs for Legend Show Groups
-        ElseIf nc = GetCheckBox66().Name Then
-            chk = GetCheckBox66()
-            pnl = GetPanel68()
-            subPnl = GetPanel1()
+        ElseIf nc = CheckBox66.Name Then
+            chk = CheckBox66
+            pnl = Panel68
+            subPnl = Panel1
             ' One box enables both pnl and subPnl and stores ShowGroups. Both panels are written
             ' back below.
             Call PlotRenderer3.SetDualControlsEnabled(chk, pnl, subPnl, _rosePlot.Legend.ShowGroups)
-            Call SetPanel1(CType(subPnl, PanelNC))
-            Call SetPanel69(CType(pnl, PanelNC))
-            Call SetCheckBox67(CType(chk, CheckBoxNC))
+            Panel1 = CType(subPnl, PanelNC)
+            Panel69 = CType(pnl, PanelNC)
+            CheckBox67 = CType(chk, CheckBoxNC)
 
             'IDs for Legend CustomFontCheckBox
         ElseIf nc = GetCheckBox02().Name Then
@@ -238,37 +238,37 @@ Partial Public NotInheritable Class RosePlotFrm
             ' applies to the group selected when the box changes.
             V1 = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
             chk = GetCheckBox02()
-            pnl = GetPanel07()
+            pnl = Panel07
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GLab(V1).CustomFont)
-            Call SetPanel07(CType(pnl, PanelNC))
-            Call SetCheckBox02(CType(chk, CheckBoxNC))
+            Panel07 = CType(pnl, PanelNC)
+            CheckBox02 = CType(chk, CheckBoxNC)
 
             'IDs for Legend CustomLabelCheckBox
         ElseIf nc = GetCheckBox01().Name Then
             V1 = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
             chk = GetCheckBox01()
-            pnl = GetPanel08()
+            pnl = Panel08
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GLab(V1).CustomLabel)
-            Call SetPanel08(CType(pnl, PanelNC))
-            Call SetCheckBox01(CType(chk, CheckBoxNC))
+            Panel08 = CType(pnl, PanelNC)
+            CheckBox01 = CType(chk, CheckBoxNC)
 
             'IDs for Legend CustomLayoutCheckBox
         ElseIf nc = GetCheckBox03().Name Then
             V1 = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
             chk = GetCheckBox03()
-            pnl = GetPanel06()
+            pnl = Panel06
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GLab(V1).CustomLayout)
-            Call SetPanel06(CType(pnl, PanelNC))
-            Call SetCheckBox03(CType(chk, CheckBoxNC))
+            Panel06 = CType(pnl, PanelNC)
+            CheckBox03 = CType(chk, CheckBoxNC)
 
             'IDs for Legend CustomSizeCheckBox
         ElseIf nc = GetCheckBox62().Name Then
             V1 = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
             chk = GetCheckBox62()
-            pnl = GetPanel64()
+            pnl = Panel64
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GLab(V1).CustomSize)
-            Call SetPanel65(CType(pnl, PanelNC))
-            Call SetCheckBox63(CType(chk, CheckBoxNC))
+            Panel65 = CType(pnl, PanelNC)
+            CheckBox63 = CType(chk, CheckBoxNC)
 
             'IDs for Legend CustomFontCheckBox
         ElseIf nc = GetCheckBoxSlot13().Name Then
@@ -276,46 +276,46 @@ Partial Public NotInheritable Class RosePlotFrm
             ' changes which entry later toggles affect.
             V1 = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot13()
-            pnl = GetPanelSlot06()
+            pnl = PanelSlot06
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TLab(V1).CustomFont)
-            Call SetPanelSlot06(CType(pnl, PanelNC))
-            Call SetCheckBoxSlot13(CType(chk, CheckBoxNC))
+            PanelSlot06 = CType(pnl, PanelNC)
+            CheckBoxSlot13 = CType(chk, CheckBoxNC)
 
             'IDs for Legend ShowByGroupsCheckBox
         ElseIf nc = GetCheckBox4().Name Then
             V1 = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBox4()
-            pnl = GetPanel8()
+            pnl = panel8
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TLab(V1).ShowByGroups)
-            Call SetPanel8(CType(pnl, PanelNC))
-            Call SetCheckBox4(CType(chk, CheckBoxNC))
+            panel8 = CType(pnl, PanelNC)
+            CheckBox4 = CType(chk, CheckBoxNC)
 
             'IDs for Legend CustomLayoutCheckBox
         ElseIf nc = GetCheckBoxSlot12().Name Then
             V1 = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot12()
-            pnl = GetPanelSlot04()
+            pnl = PanelSlot04
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TLab(V1).CustomLayout)
-            Call SetPanelSlot04(CType(pnl, PanelNC))
-            Call SetCheckBoxSlot12(CType(chk, CheckBoxNC))
+            PanelSlot04 = CType(pnl, PanelNC)
+            CheckBoxSlot12 = CType(chk, CheckBoxNC)
 
             'IDs for Legend CustomWidthCheckBox
         ElseIf nc = GetCheckBoxSlot11().Name Then
             V1 = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot11()
-            pnl = GetPanelSlot02()
+            pnl = PanelSlot02
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TLab(V1).CustomWidth)
-            Call SetPanelSlot02(CType(pnl, PanelNC))
-            Call SetCheckBoxSlot11(CType(chk, CheckBoxNC))
+            PanelSlot02 = CType(pnl, PanelNC)
+            CheckBoxSlot11 = CType(chk, CheckBoxNC)
 
             'IDs for Legend CustomLengthCheckBox
         ElseIf nc = GetCheckBoxSlot10().Name Then
             V1 = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot10()
-            pnl = GetPanel122()
+            pnl = Panel122
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TLab(V1).CustomLength)
-            Call SetPanel122(CType(pnl, PanelNC))
-            Call SetCheckBoxSlot10(CType(chk, CheckBoxNC))
+            Panel122 = CType(pnl, PanelNC)
+            CheckBoxSlot10 = CType(chk, CheckBoxNC)
 
             'IDs for Legend CustomFontCheckBox
         ElseIf nc = CheckBoxNC7().Name Then
@@ -325,8 +325,8 @@ Partial Public NotInheritable Class RosePlotFrm
             chk = CheckBoxNC7()
             pnl = PanelNC11()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.VLab(j).CustomFont)
-            Call PanelNC11(CType(pnl, PanelNC))
-            Call CheckBoxNC7(CType(chk, CheckBoxNC))
+            PanelNC11 = CType(pnl, PanelNC)
+            CheckBoxNC7 = CType(chk, CheckBoxNC)
 
             'IDs for Legend CustomLayoutCheckBox
         ElseIf nc = CheckBoxNC6().Name Then
@@ -334,8 +334,8 @@ Partial Public NotInheritable Class RosePlotFrm
             chk = CheckBoxNC6()
             pnl = PanelNC10()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.VLab(j).CustomLayout)
-            Call PanelNC10(CType(pnl, PanelNC))
-            Call CheckBoxNC6(CType(chk, CheckBoxNC))
+            PanelNC10 = CType(pnl, PanelNC)
+            CheckBoxNC6 = CType(chk, CheckBoxNC)
 
             'IDs for Legend CustomWidthCheckBox
         ElseIf nc = CheckBoxNC5().Name Then
@@ -343,8 +343,8 @@ Partial Public NotInheritable Class RosePlotFrm
             chk = CheckBoxNC5()
             pnl = PanelNC9()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.VLab(j).CustomWidth)
-            Call PanelNC9(CType(pnl, PanelNC))
-            Call CheckBoxNC5(CType(chk, CheckBoxNC))
+            PanelNC9 = CType(pnl, PanelNC)
+            CheckBoxNC5 = CType(chk, CheckBoxNC)
 
             'IDs for Legend CustomLengthCheckBox
         ElseIf nc = CheckBoxNC4().Name Then
@@ -352,219 +352,219 @@ Partial Public NotInheritable Class RosePlotFrm
             chk = CheckBoxNC4()
             pnl = PanelNC8()
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.VLab(j).CustomLength)
-            Call PanelNC8(CType(pnl, PanelNC))
-            Call CheckBoxNC4(CType(chk, CheckBoxNC))
+            PanelNC8 = CType(pnl, PanelNC)
+            CheckBoxNC4 = CType(chk, CheckBoxNC)
 
             'IDs for Legend CustomFontCheckBox
         ElseIf nc = GetCheckBoxSlot55().Name Then
             ' The subtitle options below all use the SLab entry selected in CheckedListBox1.
             V1 = _indexesB(CheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot55()
-            pnl = GetPanelSlot51()
+            pnl = PanelSlot51
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.SLab(V1).CustomFont)
-            Call SetPanelSlot51(CType(pnl, PanelNC))
-            Call CheckBoxNC8(CType(chk, CheckBoxNC))
+            PanelSlot51 = CType(pnl, PanelNC)
+            CheckBoxNC8 = CType(chk, CheckBoxNC)
 
             'IDs for Legend CustomLayoutCheckBox
         ElseIf nc = GetCheckBoxSlot54().Name Then
             V1 = _indexesB(CheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot54()
-            pnl = GetPanelSlot49()
+            pnl = PanelSlot49
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.SLab(V1).CustomLayout)
-            Call SetPanelSlot49(CType(pnl, PanelNC))
-            Call SetCheckBoxSlot54(CType(chk, CheckBoxNC))
+            PanelSlot49 = CType(pnl, PanelNC)
+            CheckBoxSlot54 = CType(chk, CheckBoxNC)
 
             'IDs for Legend CustomSizeCheckBox
         ElseIf nc = GetCheckBoxSlot47().Name Then
             V1 = _indexesB(CheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot47()
-            pnl = GetPanelSlot44()
+            pnl = PanelSlot44
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.SLab(V1).CustomSize)
-            Call SetPanelSlot44(CType(pnl, PanelNC))
-            Call SetCheckBoxSlot47(CType(chk, CheckBoxNC))
+            PanelSlot44 = CType(pnl, PanelNC)
+            CheckBoxSlot47 = CType(chk, CheckBoxNC)
 
             'IDs for Labels Title1(2)
-        ElseIf nc = GetCheckBoxSlot030().Name Then
-            chk = GetCheckBoxSlot030()
-            pnl = GetPanelNc7()
+        ElseIf nc = CheckBoxSlot030.Name Then
+            chk = CheckBoxSlot030
+            pnl = PanelNC7
             ' The number in Title1 and Title2 picks the title slot. Each slot has its own pair of
             ' boxes, one for Title1 and one for Title2.
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Labs.Title1(2).Active)
-            Call SetPanelNc7(CType(pnl, PanelNC))
-            Call SetCheckBoxSlot031(CType(chk, CheckBoxNC))
+            PanelNC7 = CType(pnl, PanelNC)
+            CheckBoxSlot031 = CType(chk, CheckBoxNC)
 
             'IDs for Title2(2)
-        ElseIf nc = GetCheckBoxSlot038().Name Then
-            chk = GetCheckBoxSlot038()
-            pnl = GetPanelNc6()
+        ElseIf nc = CheckBoxSlot038.Name Then
+            chk = CheckBoxSlot038
+            pnl = PanelNC6
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Labs.Title2(2).Active)
-            Call SetPanelNc6(CType(pnl, PanelNC))
-            Call SetCheckBoxSlot039(CType(chk, CheckBoxNC))
+            PanelNC6 = CType(pnl, PanelNC)
+            CheckBoxSlot039 = CType(chk, CheckBoxNC)
 
             'IDs for Labels Title1(3)
-        ElseIf nc = GetCheckBoxSlot046().Name Then
-            chk = GetCheckBoxSlot046()
-            pnl = GetPanelNc5()
+        ElseIf nc = CheckBoxSlot046.Name Then
+            chk = CheckBoxSlot046
+            pnl = PanelNC5
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Labs.Title1(3).Active)
-            Call SetPanelNc5(CType(pnl, PanelNC))
-            Call SetCheckBoxSlot047(CType(chk, CheckBoxNC))
+            PanelNC5 = CType(pnl, PanelNC)
+            CheckBoxSlot047 = CType(chk, CheckBoxNC)
 
             'IDs for Title2(3)
-        ElseIf nc = GetCheckBoxSlot044().Name Then
-            chk = GetCheckBoxSlot044()
-            pnl = GetPanelNc4()
+        ElseIf nc = CheckBoxSlot044.Name Then
+            chk = CheckBoxSlot044
+            pnl = PanelNC4
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Labs.Title2(3).Active)
-            Call SetPanelNc4(CType(pnl, PanelNC))
-            Call SetCheckBoxSlot045(CType(chk, CheckBoxNC))
+            PanelNC4 = CType(pnl, PanelNC)
+            CheckBoxSlot045 = CType(chk, CheckBoxNC)
 
             'IDs for Labels Title1(0)
-        ElseIf nc = GetCheckBoxNc3().Name Then
-            chk = GetCheckBoxNc3()
-            pnl = GetPanelNc3()
+        ElseIf nc = CheckBoxNC3.Name Then
+            chk = CheckBoxNC3
+            pnl = PanelNC3
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Labs.Title1(0).Active)
-            Call SetPanelNc3(CType(pnl, PanelNC))
-            Call SetCheckBoxNc3(CType(chk, CheckBoxNC))
+            PanelNC3 = CType(pnl, PanelNC)
+            CheckBoxNC3 = CType(chk, CheckBoxNC)
 
             'IDs for Title2(0)
-        ElseIf nc = GetCheckBoxNc4().Name Then
-            chk = GetCheckBoxNc4()
-            pnl = GetPanelNc2()
+        ElseIf nc = CheckBoxNC4.Name Then
+            chk = CheckBoxNC4
+            pnl = PanelNC2
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Labs.Title2(0).Active)
-            Call SetPanelNc2(CType(pnl, PanelNC))
-            Call SetCheckBoxNc4(CType(chk, CheckBoxNC))
+            PanelNC2 = CType(pnl, PanelNC)
+            CheckBoxNC4 = CType(chk, CheckBoxNC)
 
             'IDs for Labels Title1(1)
-        ElseIf nc = GetCheckBoxNc1().Name Then
-            chk = GetCheckBoxNc1()
-            pnl = GetPanelNc9()
+        ElseIf nc = CheckBoxNC1.Name Then
+            chk = CheckBoxNC1
+            pnl = PanelNC9
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Labs.Title1(1).Active)
-            Call SetPanelNc9(CType(pnl, PanelNC))
-            Call SetCheckBoxNc1(CType(chk, CheckBoxNC))
+            PanelNC9 = CType(pnl, PanelNC)
+            CheckBoxNC1 = CType(chk, CheckBoxNC)
 
             'IDs for Title2(1)
-        ElseIf nc = GetCheckBoxNc2().Name Then
-            chk = GetCheckBoxNc2()
-            pnl = GetPanelNc8()
+        ElseIf nc = CheckBoxNC2.Name Then
+            chk = CheckBoxNC2
+            pnl = PanelNC8
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Labs.Title2(1).Active)
-            Call SetPanelNc8(CType(pnl, PanelNC))
-            Call SetCheckBoxNc2(CType(chk, CheckBoxNC))
+            PanelNC8 = CType(pnl, PanelNC)
+            CheckBoxNC2 = CType(chk, CheckBoxNC)
 
             'IDs for ShowSymbolsCheckBox
-        ElseIf nc = GetCheckBox3().Name Then
-            chk = GetCheckBox3()
-            pnl = GetPanel42()
+        ElseIf nc = CheckBox3.Name Then
+            chk = CheckBox3
+            pnl = Panel42
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Symbols.ShowSymbols)
-            Call SetPanel42(CType(pnl, PanelNC))
-            Call SetCheckBox3(CType(chk, CheckBoxNC))
+            Panel42 = CType(pnl, PanelNC)
+            CheckBox3 = CType(chk, CheckBoxNC)
 
             'IDs for LogBase10Axis1CheckBox
-        ElseIf nc = GetMainCheckBox().Name Then
+        ElseIf nc = MainCheckBox.Name Then
             ' Set to 1 on every toggle of this box, checked or unchecked. No other branch in this
             ' handler sets it.
             _axisRangeChanged = 1
-            chk = GetMainCheckBox()
+            chk = MainCheckBox
             ' This stores YIntsOnly on Ex. The flag has no dependent panel, so only the stored
             ' value changes.
             Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Ex.YIntsOnly)
-            Call SetMainCheckBox(CType(chk, CheckBoxNC))
+            MainCheckBox = CType(chk, CheckBoxNC)
 
             'IDs for ShowReferenceCircleCheckBox
-        ElseIf nc = GetCheckBox13().Name Then
-            chk = GetCheckBox13()
-            pnl = GetPanel9()
+        ElseIf nc = CheckBox13.Name Then
+            chk = CheckBox13
+            pnl = panel9
             ' The reference circle options that follow each have their own box and panel. Turning
             ' this one off does not change their stored flags.
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.ShowReferenceCircle)
-            Call SetPanel92(CType(pnl, PanelNC))
-            Call SetCheckBox13(CType(chk, CheckBoxNC))
+            Panel92 = CType(pnl, PanelNC)
+            CheckBox13 = CType(chk, CheckBoxNC)
 
             'IDs for ShowMeanSymbolsCheckBox
-        ElseIf nc = GetCheckBox2().Name Then
-            chk = GetCheckBox2()
-            pnl = GetPanel22()
+        ElseIf nc = CheckBox2.Name Then
+            chk = CheckBox2
+            pnl = Panel22
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.ShowMeanSymbols)
-            Call SetPanel22(CType(pnl, PanelNC))
-            Call SetCheckBox2(CType(chk, CheckBoxNC))
+            Panel22 = CType(pnl, PanelNC)
+            CheckBox2 = CType(chk, CheckBoxNC)
 
             'IDs for ShowMeanLinesCheckBox
-        ElseIf nc = GetCheckBox12().Name Then
-            chk = GetCheckBox12()
-            pnl = GetPanel12()
+        ElseIf nc = CheckBox12.Name Then
+            chk = CheckBox12
+            pnl = Panel12
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.ShowMeanLines)
-            Call SetPanel12(CType(pnl, PanelNC))
-            Call SetCheckBox12(CType(chk, CheckBoxNC))
+            Panel12 = CType(pnl, PanelNC)
+            CheckBox12 = CType(chk, CheckBoxNC)
 
             'IDs for ShowInteriorObjectsFillsCheckBox
-        ElseIf nc = GetShowLegendCheckBox().Name Then
-            chk = GetShowLegendCheckBox()
-            pnl = GetFooterPanel2()
+        ElseIf nc = ShowLegendCheckBox.Name Then
+            chk = ShowLegendCheckBox
+            pnl = FooterPanel2
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.ShowInteriorObjectsFills)
-            Call SetFooterPanel(CType(pnl, PanelNC))
-            Call SetShowLegendCheckBox(CType(chk, CheckBoxNC))
+            FooterPanel = CType(pnl, PanelNC)
+            ShowLegendCheckBox = CType(chk, CheckBoxNC)
 
             'IDs for ShowInteriorObjectsBorders
-        ElseIf nc = GetShowGridCheckBox().Name Then
-            chk = GetShowGridCheckBox()
-            pnl = GetButtonPanel()
+        ElseIf nc = ShowGridCheckBox.Name Then
+            chk = ShowGridCheckBox
+            pnl = ButtonPanel
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.ShowInteriorObjectsBorders)
-            Call SetButtonPanel(CType(pnl, PanelNC))
-            Call SetShowGridCheckBox(CType(chk, CheckBoxNC))
+            ButtonPanel = CType(pnl, PanelNC)
+            ShowGridCheckBox = CType(chk, CheckBoxNC)
 
             'IDs for ShowMagnitudeCirclesCheckBox
-        ElseIf nc = GetCheckBox37().Name Then
-            chk = GetCheckBox37()
-            pnl = GetPanel35()
+        ElseIf nc = CheckBox37.Name Then
+            chk = CheckBox37
+            pnl = Panel35
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.ShowMagnitudeCircles)
-            Call SetPanel35(CType(pnl, PanelNC))
-            Call SetCheckBox37(CType(chk, CheckBoxNC))
+            Panel35 = CType(pnl, PanelNC)
+            CheckBox37 = CType(chk, CheckBoxNC)
 
             'IDs for ShowMagnitudeLabelsCheckBox
-        ElseIf nc = GetCheckBox50().Name Then
-            chk = GetCheckBox50()
-            pnl = GetPanel38()
+        ElseIf nc = CheckBox50.Name Then
+            chk = CheckBox50
+            pnl = Panel38
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.ShowMagnitudeLabels)
-            Call SetPanel38(CType(pnl, PanelNC))
-            Call SetCheckBox50(CType(chk, CheckBoxNC))
+            Panel38 = CType(pnl, PanelNC)
+            CheckBox50 = CType(chk, CheckBoxNC)
 
             'IDs for ShowMagnitudeLineCheckBox
-        ElseIf nc = GetCheckBox47().Name Then
-            chk = GetCheckBox47()
-            pnl = GetPanel43()
+        ElseIf nc = CheckBox47.Name Then
+            chk = CheckBox47
+            pnl = Panel43
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.ShowMagnitudeLine)
-            Call SetPanel43(CType(pnl, PanelNC))
-            Call SetCheckBox47(CType(chk, CheckBoxNC))
+            Panel43 = CType(pnl, PanelNC)
+            CheckBox47 = CType(chk, CheckBoxNC)
 
             'IDs for ShowAlternateBinFillCheckBox
-        ElseIf nc = GetCheckBox23().Name Then
-            chk = GetCheckBox23()
-            pnl = GetPanel4()
+        ElseIf nc = CheckBox23.Name Then
+            chk = CheckBox23
+            pnl = Panel4
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.ShowAlternateBinFill)
-            Call SetPanel4(CType(pnl, PanelNC))
-            Call SetCheckBox23(CType(chk, CheckBoxNC))
+            Panel4 = CType(pnl, PanelNC)
+            CheckBox23 = CType(chk, CheckBoxNC)
 
             'IDs for ShowReferenceCircleLabelsCheckBox
-        ElseIf nc = GetCheckBox22().Name Then
-            chk = GetCheckBox22()
-            pnl = GetPanel20()
+        ElseIf nc = CheckBox22.Name Then
+            chk = CheckBox22
+            pnl = Panel20
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.ShowReferenceCircleLabels)
-            Call SetPanel20(CType(pnl, PanelNC))
-            Call SetCheckBox22(CType(chk, CheckBoxNC))
+            Panel20 = CType(pnl, PanelNC)
+            CheckBox22 = CType(chk, CheckBoxNC)
 
             'IDs for ShowReferenceCircleMajorTickMarksCheckBox
-        ElseIf nc = GetCheckBox17().Name Then
-            chk = GetCheckBox17()
-            pnl = GetPanel18()
+        ElseIf nc = CheckBox17.Name Then
+            chk = CheckBox17
+            pnl = Panel18
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.ShowReferenceCircleMajorTickmarks)
-            Call SetPanel18(CType(pnl, PanelNC))
-            Call SetCheckBox17(CType(chk, CheckBoxNC))
+            Panel18 = CType(pnl, PanelNC)
+            CheckBox17 = CType(chk, CheckBoxNC)
 
             'IDs for ShowReferenceCircleMinorTickMarksCheckBox
-        ElseIf nc = GetCheckBox14().Name Then
-            chk = GetCheckBox14()
-            pnl = GetPanel15()
+        ElseIf nc = CheckBox14.Name Then
+            chk = CheckBox14
+            pnl = panel15
             Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.ShowReferenceCircleMinorTickmarks)
-            Call SetPanel15(CType(pnl, PanelNC))
-            Call SetCheckBox14(CType(chk, CheckBoxNC))
+            panel15 = CType(pnl, PanelNC)
+            CheckBox14 = CType(chk, CheckBoxNC)
 
 
         End If

@@ -27,58 +27,58 @@ Namespace ZENDEZO
         ' Each branch stores its own _legendIndexCurrent value; no two shown branches share one,
         ' and only Case Else stores 0. Codes 101-108 and 117-118 go with the plain text editor for
         ' the same titles and labels that codes 1-9 and 34 edit through a button.
-        Case GetButtonSlot080().Name : _legendIndexCurrent = 101 : AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47473), _rosePlot.Labs.Title1(2), _drawOrderCount)
-        Case GetButtonSlot084().Name : _legendIndexCurrent = 102 : AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47510), _rosePlot.Labs.Title2(2), _drawOrderCount)
-        Case GetButtonSlot082().Name : _legendIndexCurrent = 103 : AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47547), _rosePlot.Labs.Title1(3), _drawOrderCount)
-        Case GetButtonSlot078().Name : _legendIndexCurrent = 104 : AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47590), _rosePlot.Labs.Title2(3), _drawOrderCount)
-        Case GetButtonNc4().Name : _legendIndexCurrent = 105 : AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47633), _rosePlot.Labs.Title1(0), _drawOrderCount)
-        Case GetButtonNc2().Name : _legendIndexCurrent = 106 : AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47672), _rosePlot.Labs.Title2(0), _drawOrderCount)
-        Case GetButtonSlot104().Name : _legendIndexCurrent = 107 : AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47711), _rosePlot.Labs.Title1(1), _drawOrderCount)
-        Case GetButtonSlot098().Name : _legendIndexCurrent = 108 : AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47752), _rosePlot.Labs.Title2(1), _drawOrderCount)
-        Case GetButtonSlot086().Name : _legendIndexCurrent = 117 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48201), _rosePlot.Legend.Label, _drawOrderCount)
-        Case GetButton92().Name : _legendIndexCurrent = 118 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48244), _rosePlot.Legend.Label2, _drawOrderCount)
+        Case ButtonSlot080.Name : _legendIndexCurrent = 101 : AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47473), _rosePlot.Labs.Title1(2), _drawOrderCount)
+        Case ButtonSlot084.Name : _legendIndexCurrent = 102 : AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47510), _rosePlot.Labs.Title2(2), _drawOrderCount)
+        Case ButtonSlot082.Name : _legendIndexCurrent = 103 : AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47547), _rosePlot.Labs.Title1(3), _drawOrderCount)
+        Case ButtonSlot078.Name : _legendIndexCurrent = 104 : AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47590), _rosePlot.Labs.Title2(3), _drawOrderCount)
+        Case ButtonNC4.Name : _legendIndexCurrent = 105 : AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47633), _rosePlot.Labs.Title1(0), _drawOrderCount)
+        Case ButtonNC2.Name : _legendIndexCurrent = 106 : AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47672), _rosePlot.Labs.Title2(0), _drawOrderCount)
+        Case ButtonSlot104.Name : _legendIndexCurrent = 107 : AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47711), _rosePlot.Labs.Title1(1), _drawOrderCount)
+        Case ButtonSlot098.Name : _legendIndexCurrent = 108 : AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47752), _rosePlot.Labs.Title2(1), _drawOrderCount)
+        Case ButtonSlot086.Name : _legendIndexCurrent = 117 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48201), _rosePlot.Legend.Label, _drawOrderCount)
+        Case Button92.Name : _legendIndexCurrent = 118 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48244), _rosePlot.Legend.Label2, _drawOrderCount)
         ' The button is passed to the editor and then stored back through its setter, so the form
         ' keeps the edited button.
-        Case GetButtonSlot026().Name : _legendIndexCurrent = 1 : editButton = GetButtonSlot026() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Labs.Title1(2), StringTable.ReadString(48287), _drawOrderCount) : SetButtonSlot027(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButtonSlot034().Name : _legendIndexCurrent = 2 : editButton = GetButtonSlot034() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Labs.Title2(2), StringTable.ReadString(48354), _drawOrderCount) : SetButtonSlot035(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButtonSlot050().Name : _legendIndexCurrent = 3 : editButton = GetButtonSlot050() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Labs.Title1(3), StringTable.ReadString(48421), _drawOrderCount) : SetButtonSlot051(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButtonSlot032().Name : _legendIndexCurrent = 4 : editButton = GetButtonSlot032() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Labs.Title2(3), StringTable.ReadString(48494), _drawOrderCount) : SetButtonSlot033(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButtonNc5().Name : _legendIndexCurrent = 5 : editButton = GetButtonNc5() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Labs.Title1(0), StringTable.ReadString(48567), _drawOrderCount) : SetButtonNc5(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButtonNc3().Name : _legendIndexCurrent = 6 : editButton = GetButtonNc3() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Labs.Title2(0), StringTable.ReadString(48636), _drawOrderCount) : SetButtonNc3(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButtonSlot108().Name : _legendIndexCurrent = 7 : editButton = GetButtonSlot108() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Labs.Title1(1), StringTable.ReadString(48705), _drawOrderCount) : SetButtonNc1(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButtonSlot102().Name : _legendIndexCurrent = 8 : editButton = GetButtonSlot102() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Labs.Title2(1), StringTable.ReadString(48776), _drawOrderCount) : SetButtonSlot103(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButtonSlot024().Name : _legendIndexCurrent = 9 : editButton = GetButtonSlot024() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.Label, StringTable.ReadString(48847), _drawOrderCount) : SetButtonSlot025(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButton96().Name : _legendIndexCurrent = 34 : editButton = GetButton96() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.Label2, StringTable.ReadString(48910), _drawOrderCount) : SetButton97(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButton05().Name : _legendIndexCurrent = 18 : editButton = GetButton05() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.GLab(0).TxT, StringTable.ReadString(49581), _drawOrderCount) : SetButton05(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButton07().Name : _legendIndexCurrent = 19 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), _rosePlot.Legend.GLab(0).TxT, _drawOrderCount)
-        Case GetButton06().Name
+        Case ButtonSlot026.Name : _legendIndexCurrent = 1 : editButton = ButtonSlot026 : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Labs.Title1(2), StringTable.ReadString(48287), _drawOrderCount) : ButtonSlot027 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case ButtonSlot034.Name : _legendIndexCurrent = 2 : editButton = ButtonSlot034 : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Labs.Title2(2), StringTable.ReadString(48354), _drawOrderCount) : ButtonSlot035 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case ButtonSlot050.Name : _legendIndexCurrent = 3 : editButton = ButtonSlot050 : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Labs.Title1(3), StringTable.ReadString(48421), _drawOrderCount) : ButtonSlot051 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case ButtonSlot032.Name : _legendIndexCurrent = 4 : editButton = ButtonSlot032 : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Labs.Title2(3), StringTable.ReadString(48494), _drawOrderCount) : ButtonSlot033 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case ButtonNC5.Name : _legendIndexCurrent = 5 : editButton = ButtonNC5 : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Labs.Title1(0), StringTable.ReadString(48567), _drawOrderCount) : ButtonNC5 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case ButtonNC3.Name : _legendIndexCurrent = 6 : editButton = ButtonNC3 : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Labs.Title2(0), StringTable.ReadString(48636), _drawOrderCount) : ButtonNC3 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case ButtonSlot108.Name : _legendIndexCurrent = 7 : editButton = ButtonSlot108 : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Labs.Title1(1), StringTable.ReadString(48705), _drawOrderCount) : ButtonNC1 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case ButtonSlot102.Name : _legendIndexCurrent = 8 : editButton = ButtonSlot102 : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Labs.Title2(1), StringTable.ReadString(48776), _drawOrderCount) : ButtonSlot103 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case ButtonSlot024.Name : _legendIndexCurrent = 9 : editButton = ButtonSlot024 : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.Label, StringTable.ReadString(48847), _drawOrderCount) : ButtonSlot025 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case Button96.Name : _legendIndexCurrent = 34 : editButton = Button96 : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.Label2, StringTable.ReadString(48910), _drawOrderCount) : Button97 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case Button05.Name : _legendIndexCurrent = 18 : editButton = Button05 : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.GLab(0).TxT, StringTable.ReadString(49581), _drawOrderCount) : Button05 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case Button07.Name : _legendIndexCurrent = 19 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), _rosePlot.Legend.GLab(0).TxT, _drawOrderCount)
+        Case Button06.Name
           _legendIndexCurrent = 20
           ' The list's SelectedIndex is 0-based and the legend arrays are read one slot higher,
           ' hence the +1. GroupOrder turns a list position into a group index. With no selection,
           ' SelectedIndex is -1 and element 0 is used.
           Dim groupIndex As Integer = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
           AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & groupIndex.ToString & StringTable.ReadString(49740), _rosePlot.Legend.GLab(groupIndex).TxT, _drawOrderCount)
-        Case GetFirstButton().Name
+        Case FirstButton.Name
           _legendIndexCurrent = 21
           Dim groupIndex As Integer = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
-          editButton = GetFirstButton()
+          editButton = FirstButton
           AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.GLab(groupIndex).TxT, StringTable.ReadString(49713) & groupIndex.ToString & StringTable.ReadString(49767), _drawOrderCount)
-          SetFirstButton(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButtonSlot28().Name : _legendIndexCurrent = 22 : editButton = GetButtonSlot28() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.TLab(0).TxT, StringTable.ReadString(49824) & _statusText & StringTable.ReadString(49767), _drawOrderCount) : SetButtonSlot28(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButtonSlot07().Name
+          FirstButton = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case ButtonSlot28.Name : _legendIndexCurrent = 22 : editButton = ButtonSlot28 : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.TLab(0).TxT, StringTable.ReadString(49824) & _statusText & StringTable.ReadString(49767), _drawOrderCount) : ButtonSlot28 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case ButtonSlot07.Name
           _legendIndexCurrent = 23
           ' _groupIds maps the selected list row to the TLab index, and _textItems supplies that
           ' entry's name for the dialog caption.
           Dim textIndex As Integer = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
-          editButton = GetButtonSlot07()
+          editButton = ButtonSlot07
           AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.TLab(textIndex).TxT, StringTable.ReadString(49824) & _statusText & StringTable.ReadString(49839) & _textItems(textIndex) & StringTable.ReadString(49844), _drawOrderCount)
-          SetButtonSlot07(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButtonSlot27().Name : _legendIndexCurrent = 24 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49824) & _statusText & StringTable.ReadString(49740), _rosePlot.Legend.TLab(0).TxT, _drawOrderCount)
-        Case GetButtonSlot05().Name
+          ButtonSlot07 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case ButtonSlot27.Name : _legendIndexCurrent = 24 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49824) & _statusText & StringTable.ReadString(49740), _rosePlot.Legend.TLab(0).TxT, _drawOrderCount)
+        Case ButtonSlot05.Name
           _legendIndexCurrent = 25
           Dim textIndex As Integer = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
           AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49824) & _statusText & StringTable.ReadString(49839) & _textItems(textIndex) & StringTable.ReadString(49903), _rosePlot.Legend.TLab(textIndex).TxT, _drawOrderCount)
-        Case GetPrintButton2().Name : _legendIndexCurrent = 26 : editButton = GetPrintButton2() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.VLab(0).TxT, StringTable.ReadString(49932), _drawOrderCount) : SetPrintButton(DirectCast(editButton, RenlevoControls.ButtonNC))
+        Case PrintButton2.Name : _legendIndexCurrent = 26 : editButton = PrintButton2 : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.VLab(0).TxT, StringTable.ReadString(49932), _drawOrderCount) : PrintButton = DirectCast(editButton, RenlevoControls.ButtonNC)
         Case ButtonNC6().Name
           _legendIndexCurrent = 27
           ' _indexesC maps rows of CheckedListBox2 to VLab indexes; _indexesB below does the same
@@ -86,41 +86,41 @@ Namespace ZENDEZO
           Dim lineIndex As Integer = _indexesC(CheckedListBox2().SelectedIndex + 1)
           editButton = ButtonNC6()
           AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.VLab(lineIndex).TxT, StringTable.ReadString(50023) & lineIndex.ToString & StringTable.ReadString(49767), _drawOrderCount)
-          ButtonNC6(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetSaveButton().Name : _legendIndexCurrent = 28 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), _rosePlot.Legend.VLab(0).TxT, _drawOrderCount)
+          ButtonNC6 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case SaveButton.Name : _legendIndexCurrent = 28 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), _rosePlot.Legend.VLab(0).TxT, _drawOrderCount)
         Case ButtonNC5().Name
           _legendIndexCurrent = 29
           Dim lineIndex As Integer = _indexesC(CheckedListBox2().SelectedIndex + 1)
           AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & lineIndex.ToString & StringTable.ReadString(49740), _rosePlot.Legend.VLab(lineIndex).TxT, _drawOrderCount)
-        Case ButtonNC2().Name : _legendIndexCurrent = 30 : editButton = ButtonNC2() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.SLab(0).TxT, StringTable.ReadString(50121), _drawOrderCount) : ButtonNC2(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButtonSlot52().Name
+        Case ButtonNC2().Name : _legendIndexCurrent = 30 : editButton = ButtonNC2() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.SLab(0).TxT, StringTable.ReadString(50121), _drawOrderCount) : ButtonNC2 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case ButtonSlot52.Name
           _legendIndexCurrent = 31
           Dim symbolIndex As Integer = _indexesB(CheckedListBox1().SelectedIndex + 1)
-          editButton = GetButtonSlot52()
+          editButton = ButtonSlot52
           AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.SLab(symbolIndex).TxT, StringTable.ReadString(50216) & symbolIndex.ToString & StringTable.ReadString(49767), _drawOrderCount)
-          SetButtonSlot52(DirectCast(editButton, RenlevoControls.ButtonNC))
+          ButtonSlot52 = DirectCast(editButton, RenlevoControls.ButtonNC)
         Case ButtonNC1().Name : _legendIndexCurrent = 32 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), _rosePlot.Legend.SLab(0).TxT, _drawOrderCount)
-        Case GetButtonSlot50().Name
+        Case ButtonSlot50.Name
           _legendIndexCurrent = 33
           Dim symbolIndex As Integer = _indexesB(CheckedListBox1().SelectedIndex + 1)
           AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & symbolIndex.ToString & StringTable.ReadString(49740), _rosePlot.Legend.SLab(symbolIndex).TxT, _drawOrderCount)
-        Case GetButton2().Name
+        Case Button2.Name
           _legendIndexCurrent = 35
           Dim groupIndex As Integer = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
-          editButton = GetButton2()
+          editButton = Button2
           AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.GLab(groupIndex).Title, StringTable.ReadString(50322), _drawOrderCount)
-          SetButton2(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButton12().Name
+          Button2 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case Button12.Name
           _legendIndexCurrent = 36
           Dim groupIndex As Integer = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
           AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & groupIndex.ToString & StringTable.ReadString(50403), _rosePlot.Legend.GLab(groupIndex).Title, _drawOrderCount)
-        Case GetButton5().Name
+        Case Button5.Name
           _legendIndexCurrent = 37
           Dim textIndex As Integer = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
-          editButton = GetButton5()
+          editButton = Button5
           AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.TLab(textIndex).Title, StringTable.ReadString(50430), _drawOrderCount)
-          SetButton52(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButton4().Name
+          Button52 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case Button4.Name
           _legendIndexCurrent = 38
           Dim textIndex As Integer = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
           AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49824) & _statusText & StringTable.ReadString(50523) & textIndex.ToString & StringTable.ReadString(50403), _rosePlot.Legend.TLab(textIndex).Title, _drawOrderCount)
@@ -129,28 +129,28 @@ Namespace ZENDEZO
           Dim lineIndex As Integer = _indexesC(CheckedListBox2().SelectedIndex + 1)
           editButton = ButtonNC4()
           AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.VLab(lineIndex).Title, StringTable.ReadString(50526), _drawOrderCount)
-          ButtonNC4(DirectCast(editButton, RenlevoControls.ButtonNC))
+          ButtonNC4 = DirectCast(editButton, RenlevoControls.ButtonNC)
         Case ButtonNC3().Name
           _legendIndexCurrent = 40
           Dim lineIndex As Integer = _indexesC(CheckedListBox2().SelectedIndex + 1)
           AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) & lineIndex.ToString & StringTable.ReadString(50403), _rosePlot.Legend.VLab(lineIndex).Title, _drawOrderCount)
-        Case GetButtonSlot37().Name
+        Case ButtonSlot37.Name
           _legendIndexCurrent = 41
           Dim symbolIndex As Integer = _indexesB(CheckedListBox1().SelectedIndex + 1)
           editButton = ButtonNC4()
           AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.SLab(symbolIndex).Title, StringTable.ReadString(50526), _drawOrderCount)
-          ButtonNC4(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButtonSlot36().Name
+          ButtonNC4 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case ButtonSlot36.Name
           _legendIndexCurrent = 42
           Dim symbolIndex As Integer = _indexesB(CheckedListBox1().SelectedIndex + 1)
           AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & symbolIndex.ToString & StringTable.ReadString(50403), _rosePlot.Legend.SLab(symbolIndex).Title, _drawOrderCount)
-        Case GetButton03().Name : _legendIndexCurrent = 321 : editButton = GetButton03() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Labs.Comments(GetCheckedList4().SelectedIndex + 1), StringTable.ReadString(51897), _drawOrderCount) : SetButton03(DirectCast(editButton, RenlevoControls.ButtonNC))
+        Case Button03.Name : _legendIndexCurrent = 321 : editButton = Button03 : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Labs.Comments(GetCheckedList4().SelectedIndex + 1), StringTable.ReadString(51897), _drawOrderCount) : Button03 = DirectCast(editButton, RenlevoControls.ButtonNC)
         ' These two edit number formats, not text, so no button is passed or stored back.
-        Case GetNextButton().Name : _legendIndexCurrent = 322 : AxisHelper.EditNumberFormat(StringTable.ReadString(336204), _rosePlot.ReferenceCircleLabelFormat, _drawOrderCount)
-        Case GetBackButton().Name : _legendIndexCurrent = 323 : AxisHelper.EditNumberFormat(StringTable.ReadString(336263), _rosePlot.MagnitudeLabelFormat, _drawOrderCount)
+        Case NextButton.Name : _legendIndexCurrent = 322 : AxisHelper.EditNumberFormat(StringTable.ReadString(336204), _rosePlot.ReferenceCircleLabelFormat, _drawOrderCount)
+        Case BackButton.Name : _legendIndexCurrent = 323 : AxisHelper.EditNumberFormat(StringTable.ReadString(336263), _rosePlot.MagnitudeLabelFormat, _drawOrderCount)
 
-        Case GetButton32().Name : _legendIndexCurrent = 600 : AxisHelper.ShowSymbolFormatDialog(StringTable.ReadString(52278), _rosePlot.Symbols, _drawOrderCount)
-        Case GetSecondButton().Name
+        Case Button32.Name : _legendIndexCurrent = 600 : AxisHelper.ShowSymbolFormatDialog(StringTable.ReadString(52278), _rosePlot.Symbols, _drawOrderCount)
+        Case SecondButton.Name
           ' Adds a line. ReDim Preserve keeps the existing lines and appends one slot at the new
           ' NumLines.
           _rosePlot.NumLines += 1
@@ -192,7 +192,7 @@ Namespace ZENDEZO
           ' NumLines - 1 is the new line's row in the 0-based list.
           PopulateLineList(_rosePlot.NumLines - 1)
           PopulateLegendList(_rosePlot.NumLines - 1)
-        Case GetButton52().Name
+        Case Button52.Name
           Dim lineToDelete As Integer = GetCheckedList2().SelectedIndex + 1
           ' Deletion is refused while NumLines is 1 or less, so one line always remains. The same
           ' index is removed from Line and VLab so the two arrays stay aligned.
@@ -202,7 +202,7 @@ Namespace ZENDEZO
             PopulateLineList(_rosePlot.NumLines - 1)
             PopulateLegendList(_rosePlot.NumLines - 1)
           End If
-        Case GetButton02().Name
+        Case Button02.Name
           ' Adds a comment by copying the last one and then resetting its placement. Only the
           ' entries for the copy's current LayType are cleared; placements stored for other layout
           ' types are kept.
@@ -221,14 +221,14 @@ Namespace ZENDEZO
             .Text = StringTable.ReadString(54920) & _rosePlot.Labs.NumComments.ToString
           End With
           FillCommentList(_rosePlot.Labs.NumComments - 1)
-        Case GetButton7().Name
+        Case Button7.Name
           Dim commentToDelete As Integer = GetCheckedList4().SelectedIndex + 1
           ' As with lines, the last remaining comment cannot be deleted.
           If _rosePlot.Labs.NumComments > 1 And commentToDelete >= 0 Then
             PlotFormFactory.RemoveArrayItem(_rosePlot.Labs.NumComments, commentToDelete, _rosePlot.Labs.Comments)
             FillCommentList(commentToDelete - 1)
           End If
-        Case GetButton04().Name
+        Case Button04.Name
           ' Group and Value are sized by NumGroups and Ref by NumRefs. Both counts go up together
           ' so each new group has a matching reference entry.
           Dim selectedGroup As Integer = GetCheckedList3().SelectedIndex + 1
@@ -252,7 +252,7 @@ Namespace ZENDEZO
           PlotRenderer3.ConfigureLegendGroup(4, _rosePlot.ExtraSymbols.NumRefs, _rosePlot.Legend.SLab(_rosePlot.ExtraSymbols.NumRefs))
           FillExtraGroupList(selectedGroup)
           FillSymbolList(_rosePlot.ExtraSymbols.NumRefs)
-        Case GetButton6().Name
+        Case Button6.Name
           Dim groupToDelete As Integer = GetCheckedList3().SelectedIndex + 1
           Dim extraCount As Integer = _rosePlot.ExtraSymbols.NumGroups
           ' The selection after deletion is capped at extraCount - 1, so removing the last group
@@ -272,7 +272,7 @@ Namespace ZENDEZO
             FillExtraGroupList(newSelection)
             FillSymbolList(newSelection)
           End If
-        Case GetButton42().Name
+        Case Button42.Name
           ' Moves the selected group up one place in the legend order. Position 0 means no
           ' selection and position 1 is already first, so neither changes anything or redraws.
           Dim position As Integer = GetCheckedList1().SelectedIndex + 1
@@ -282,7 +282,7 @@ Namespace ZENDEZO
             ' with 2, and row 1 is selected.
             Case Else : SpecialFunctions.Swap(_rosePlot.Legend.GroupOrder(position), _rosePlot.Legend.GroupOrder(position - 1)) : FillGroupList(position - 2)
           End Select
-        Case GetButton3().Name
+        Case Button3.Name
           ' NumSyms counts the entries in the group list; the last one can't move down, and no
           ' redraw follows.
           Dim symbolCount As Integer = _rosePlot.NumSyms
@@ -293,35 +293,35 @@ Namespace ZENDEZO
             ' position in the 0-based list.
             Case Else : SpecialFunctions.Swap(_rosePlot.Legend.GroupOrder(position), _rosePlot.Legend.GroupOrder(position + 1)) : FillGroupList(position)
           End Select
-        Case GetButton9().Name
+        Case Button9.Name
           ' Each of these four buttons calls ShiftSelectedItems with a different first argument (0
           ' to 3) to move the selected entries of the draw-order list. The list is fetched, handed
           ' over with ok, and then stored back.
           Dim orderList As RenlevoControls.ListBoxNC = GetListBox1()
           PlotRenderer3.ShiftSelectedItems(0, _rosePlot.NumOrder, _rosePlot.Order, orderList, ok)
           SetListBox1(orderList)
-        Case GetButton8().Name
+        Case Button8.Name
           Dim orderList As RenlevoControls.ListBoxNC = GetListBox1()
           PlotRenderer3.ShiftSelectedItems(1, _rosePlot.NumOrder, _rosePlot.Order, orderList, ok)
           SetListBox1(orderList)
-        Case GetButton11().Name
+        Case Button11.Name
           Dim orderList As RenlevoControls.ListBoxNC = GetListBox1()
           PlotRenderer3.ShiftSelectedItems(2, _rosePlot.NumOrder, _rosePlot.Order, orderList, ok)
           SetListBox1(orderList)
-        Case GetButton10().Name
+        Case Button10.Name
           Dim orderList As RenlevoControls.ListBoxNC = GetListBox1()
           PlotRenderer3.ShiftSelectedItems(3, _rosePlot.NumOrder, _rosePlot.Order, orderList, ok)
           SetListBox1(orderList)
         ' This button only marks the axis range as changed; the redraw at the end does the rest.
-        Case GetRunButton().Name : _axisRangeChanged = 1
-        Case GetButton22().Name : _legendIndexCurrent = 621 : AxisHelper.ShowSymbolFormatDialog(StringTable.ReadString(336308), _rosePlot.MeanSymbols, _drawOrderCount)
-        Case GetButton1().Name : _legendIndexCurrent = 622 : AxisHelper.ShowLineFormDialog(StringTable.ReadString(336347), _rosePlot.MeanLines.Line, _rosePlot.MeanLines.LineAddEnds, True, StringTable.ReadString(9382), Enums._SourceType.Symbols, AxisHelper.ToFillGroups(_rosePlot.MeanSymbols), _drawOrderCount, False, 0)
-        Case GetCloseButton3().Name : _legendIndexCurrent = 624 : AxisHelper.ShowLineFormDialog(StringTable.ReadString(336382), _rosePlot.InteriorObjectsBorders.Line, _rosePlot.InteriorObjectsBorders.LineAddEnds, True, StringTable.ReadString(9382), Enums._SourceType.Symbols, AxisHelper.ToFillGroups(_rosePlot.MeanSymbols), _drawOrderCount, False, 0)
-        Case GetApplyButton().Name : _legendIndexCurrent = 625 : AxisHelper.ShowFillDialog(StringTable.ReadString(336409), _rosePlot.InteriorObjectsFills, False, "", Enums._SourceType.Fills, _rosePlot.InteriorObjectsFills, _drawOrderCount, False)
-        Case GetButton49().Name : _legendIndexCurrent = 631 : editButton = GetButton49() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.MagnitudeLabelFont, StringTable.ReadString(336448), _drawOrderCount) : SetButton49(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButton21().Name : _legendIndexCurrent = 632 : editButton = GetButton21() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.ReferenceCircleLabelFont, StringTable.ReadString(336523), _drawOrderCount) : SetButton21(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButton19().Name : _legendIndexCurrent = 633 : editButton = GetButton19() : AxisHelper.EditTickmarkFormat(0, editButton, _rosePlot.ReferenceCircle, _rosePlot.ReferenceCircleMajorTickmarkFormat, StringTable.ReadString(336612), 1, _drawOrderCount) : SetButton19(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButton16().Name : _legendIndexCurrent = 634 : editButton = GetButton16() : AxisHelper.EditTickmarkFormat(0, editButton, _rosePlot.ReferenceCircle, _rosePlot.ReferenceCircleMinorTickmarkFormat, StringTable.ReadString(336677), 1, _drawOrderCount) : SetButton16(DirectCast(editButton, RenlevoControls.ButtonNC))
+        Case RunButton.Name : _axisRangeChanged = 1
+        Case Button22.Name : _legendIndexCurrent = 621 : AxisHelper.ShowSymbolFormatDialog(StringTable.ReadString(336308), _rosePlot.MeanSymbols, _drawOrderCount)
+        Case Button1.Name : _legendIndexCurrent = 622 : AxisHelper.ShowLineFormDialog(StringTable.ReadString(336347), _rosePlot.MeanLines.Line, _rosePlot.MeanLines.LineAddEnds, True, StringTable.ReadString(9382), Enums._SourceType.Symbols, AxisHelper.ToFillGroups(_rosePlot.MeanSymbols), _drawOrderCount, False, 0)
+        Case CloseButton3.Name : _legendIndexCurrent = 624 : AxisHelper.ShowLineFormDialog(StringTable.ReadString(336382), _rosePlot.InteriorObjectsBorders.Line, _rosePlot.InteriorObjectsBorders.LineAddEnds, True, StringTable.ReadString(9382), Enums._SourceType.Symbols, AxisHelper.ToFillGroups(_rosePlot.MeanSymbols), _drawOrderCount, False, 0)
+        Case ApplyButton.Name : _legendIndexCurrent = 625 : AxisHelper.ShowFillDialog(StringTable.ReadString(336409), _rosePlot.InteriorObjectsFills, False, "", Enums._SourceType.Fills, _rosePlot.InteriorObjectsFills, _drawOrderCount, False)
+        Case Button49.Name : _legendIndexCurrent = 631 : editButton = Button49 : AxisHelper.EditButtonTextLine(editButton, _rosePlot.MagnitudeLabelFont, StringTable.ReadString(336448), _drawOrderCount) : Button49 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case Button21.Name : _legendIndexCurrent = 632 : editButton = Button21 : AxisHelper.EditButtonTextLine(editButton, _rosePlot.ReferenceCircleLabelFont, StringTable.ReadString(336523), _drawOrderCount) : Button21 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case Button19.Name : _legendIndexCurrent = 633 : editButton = Button19 : AxisHelper.EditTickmarkFormat(0, editButton, _rosePlot.ReferenceCircle, _rosePlot.ReferenceCircleMajorTickmarkFormat, StringTable.ReadString(336612), 1, _drawOrderCount) : Button19 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case Button16.Name : _legendIndexCurrent = 634 : editButton = Button16 : AxisHelper.EditTickmarkFormat(0, editButton, _rosePlot.ReferenceCircle, _rosePlot.ReferenceCircleMinorTickmarkFormat, StringTable.ReadString(336677), 1, _drawOrderCount) : Button16 = DirectCast(editButton, RenlevoControls.ButtonNC)
         ' Unknown buttons reset the code to 0 but still cause a redraw, since ok stays True.
         Case Else : _legendIndexCurrent = 0
 

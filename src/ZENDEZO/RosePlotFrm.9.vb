@@ -15,74 +15,74 @@ Partial Public NotInheritable Class RosePlotFrm
 				_rosePlot.Legend.TLab(_groupIds(GetCheckedListBox1().SelectedIndex + 1)).TxT.Text = GetComboBoxSlot08().Text
 			Case GetComboBoxSlot048().Name
 				_rosePlot.Labs.Title1(2).Text = GetComboBoxSlot048().Text
-			Case GetComboBoxSlot042().Name
-				_rosePlot.Labs.Title2(2).Text = GetComboBoxSlot042().Text
-			Case GetComboBoxSlot040().Name
-				_rosePlot.Labs.Title1(3).Text = GetComboBoxSlot040().Text
-			Case GetComboBoxSlot036().Name
-				_rosePlot.Labs.Title2(3).Text = GetComboBoxSlot036().Text
-			Case GetComboBoxNc2().Name
-				_rosePlot.Labs.Title1(0).Text = GetComboBoxNc2().Text
-			Case GetComboBoxNc1().Name
-				_rosePlot.Labs.Title2(0).Text = GetComboBoxNc1().Text
-			Case GetComboBoxSlot106().Name
-				_rosePlot.Labs.Title1(1).Text = GetComboBoxSlot106().Text
-			Case GetComboBoxSlot100().Name
-				_rosePlot.Labs.Title2(1).Text = GetComboBoxSlot100().Text
-			Case GetComboBoxSlot022().Name
-				_rosePlot.Legend.Label.Text = GetComboBoxSlot022().Text
-			Case GetComboBox94().Name
-				_rosePlot.Legend.Label2.Text = GetComboBox94().Text
+			Case ComboBoxSlot042.Name
+				_rosePlot.Labs.Title2(2).Text = ComboBoxSlot042.Text
+			Case ComboBoxSlot040.Name
+				_rosePlot.Labs.Title1(3).Text = ComboBoxSlot040.Text
+			Case ComboBoxSlot036.Name
+				_rosePlot.Labs.Title2(3).Text = ComboBoxSlot036.Text
+			Case ComboBoxNC2.Name
+				_rosePlot.Labs.Title1(0).Text = ComboBoxNC2.Text
+			Case ComboBoxNC1.Name
+				_rosePlot.Labs.Title2(0).Text = ComboBoxNC1.Text
+			Case ComboBoxSlot106.Name
+				_rosePlot.Labs.Title1(1).Text = ComboBoxSlot106.Text
+			Case ComboBoxSlot100.Name
+				_rosePlot.Labs.Title2(1).Text = ComboBoxSlot100.Text
+			Case ComboBoxSlot022.Name
+				_rosePlot.Legend.Label.Text = ComboBoxSlot022.Text
+			Case ComboBox94.Name
+				_rosePlot.Legend.Label2.Text = ComboBox94.Text
 			'Control
-			Case GetScaleComboBox().Name
+			Case ScaleComboBox.Name
 				_axisRangeChanged = 1
 				' CDbl throws on text that isn't a number. The flag above is already set by then,
 				' and no redraw starts.
-				_rosePlot.Extents.YMin = CDbl(GetScaleComboBox().Text)
-			Case GetSeriesComboBox2().Name
+				_rosePlot.Extents.YMin = CDbl(ScaleComboBox.Text)
+			Case SeriesComboBox2.Name
 				_axisRangeChanged = 1
-				_rosePlot.Extents.YMax = CDbl(GetSeriesComboBox2().Text)
-			Case GetSeriesComboBox().Name
-				_rosePlot.ReferenceAngle = ListSamples.ClampAbsInteger(GetSeriesComboBox().Text, 0, 360)
-			Case GetScaleComboBox2().Name
-				_rosePlot.InteriorObjectsRadius = ListSamples.ClampAbsInteger(GetScaleComboBox2().Text, 1, 500)
-			Case GetSeriesSelector().Name
-				_rosePlot.InteriorObjectsBins = ListSamples.ClampAbsInteger(GetSeriesSelector().Text, 0, 720)
-			Case GetComboBox7().Name
-				_rosePlot.InteriorObjectsMax = ListSamples.ClampAbsInteger(GetComboBox7().Text, 0, 10000000)
-			Case GetComboBox6().Name
-				_rosePlot.RawDataBins = ListSamples.ClampAbsInteger(GetComboBox6().Text, 0, 720)
-			Case GetComboBox5().Name
-				_rosePlot.RawDataRadius = ListSamples.ClampAbsInteger(GetComboBox5().Text, 1, 500)
-			Case GetComboBox4().Name
-				_rosePlot.RawDataWidth = ListSamples.ClampAbsInteger(GetComboBox4().Text, 1, 500)
-			Case GetComboBox11().Name
-				_rosePlot.ReferenceCircleRadius = ListSamples.ClampAbsInteger(GetComboBox11().Text, 1, 500)
-			Case GetComboBox2().Name
-				_rosePlot.MeanSymbolRadius = ListSamples.ClampAbsInteger(GetComboBox2().Text, 1, 500)
-			Case GetComboBox1().Name
-				_rosePlot.MeanLineRadius = ListSamples.ClampAbsInteger(GetComboBox1().Text, 1, 500)
-			Case GetValueComboBox().Name
-				_rosePlot.RosePetalWidth = ListSamples.ClampAbsInteger(GetValueComboBox().Text, 1, 100)
-			Case GetUnitComboBox2().Name
-				_rosePlot.HistogramBasePercent = ListSamples.ClampAbsInteger(GetUnitComboBox2().Text, 1, 100)
-			Case GetComboBox51().Name
-				_rosePlot.NumMagnitudeCircles = ListSamples.ClampAbsInteger(GetComboBox51().Text, 0, 100)
-			Case GetNoteComboBox().Name
-				_rosePlot.NumRadialAxes = ListSamples.ClampAbsInteger(GetNoteComboBox().Text, 0, 100)
-			Case GetComboBox45().Name
-				_rosePlot.MagnitudeLabelAngle = ListSamples.ClampAbsInteger(GetComboBox45().Text, 0, 360)
-			Case GetComboBox25().Name
-				_rosePlot.ReferenceCircleNumMajorTicks = ListSamples.ClampAbsInteger(GetComboBox25().Text, 0, 360)
-			Case GetComboBox23().Name
-				_rosePlot.ReferenceCircleNumMinorTicks = ListSamples.ClampAbsInteger(GetComboBox23().Text, 0, 360)
-			Case GetComboBox27().Name
+				_rosePlot.Extents.YMax = CDbl(SeriesComboBox2.Text)
+			Case SeriesComboBox.Name
+				_rosePlot.ReferenceAngle = ListSamples.ClampAbsInteger(SeriesComboBox.Text, 0, 360)
+			Case ScaleComboBox2.Name
+				_rosePlot.InteriorObjectsRadius = ListSamples.ClampAbsInteger(ScaleComboBox2.Text, 1, 500)
+			Case SeriesSelector.Name
+				_rosePlot.InteriorObjectsBins = ListSamples.ClampAbsInteger(SeriesSelector.Text, 0, 720)
+			Case ComboBox7.Name
+				_rosePlot.InteriorObjectsMax = ListSamples.ClampAbsInteger(ComboBox7.Text, 0, 10000000)
+			Case ComboBox6.Name
+				_rosePlot.RawDataBins = ListSamples.ClampAbsInteger(ComboBox6.Text, 0, 720)
+			Case ComboBox5.Name
+				_rosePlot.RawDataRadius = ListSamples.ClampAbsInteger(ComboBox5.Text, 1, 500)
+			Case ComboBox4.Name
+				_rosePlot.RawDataWidth = ListSamples.ClampAbsInteger(ComboBox4.Text, 1, 500)
+			Case ComboBox11.Name
+				_rosePlot.ReferenceCircleRadius = ListSamples.ClampAbsInteger(ComboBox11.Text, 1, 500)
+			Case ComboBox2.Name
+				_rosePlot.MeanSymbolRadius = ListSamples.ClampAbsInteger(ComboBox2.Text, 1, 500)
+			Case ComboBox1.Name
+				_rosePlot.MeanLineRadius = ListSamples.ClampAbsInteger(ComboBox1.Text, 1, 500)
+			Case ValueComboBox.Name
+				_rosePlot.RosePetalWidth = ListSamples.ClampAbsInteger(ValueComboBox.Text, 1, 100)
+			Case UnitComboBox2.Name
+				_rosePlot.HistogramBasePercent = ListSamples.ClampAbsInteger(UnitComboBox2.Text, 1, 100)
+			Case ComboBox51.Name
+				_rosePlot.NumMagnitudeCircles = ListSamples.ClampAbsInteger(ComboBox51.Text, 0, 100)
+			Case NoteComboBox.Name
+				_rosePlot.NumRadialAxes = ListSamples.ClampAbsInteger(NoteComboBox.Text, 0, 100)
+			Case ComboBox45.Name
+				_rosePlot.MagnitudeLabelAngle = ListSamples.ClampAbsInteger(ComboBox45.Text, 0, 360)
+			Case ComboBox25.Name
+				_rosePlot.ReferenceCircleNumMajorTicks = ListSamples.ClampAbsInteger(ComboBox25.Text, 0, 360)
+			Case ComboBox23.Name
+				_rosePlot.ReferenceCircleNumMinorTicks = ListSamples.ClampAbsInteger(ComboBox23.Text, 0, 360)
+			Case ComboBox27.Name
 				' This is the only setting whose range allows negative values, from -500 to 500.
-				_rosePlot.ReferenceCircleLabelRadiusAdd = ListSamples.ClampAbsInteger(GetComboBox27().Text, -500, 500)
-			Case GetComboBox31().Name
-				_rosePlot.BinOffset = ListSamples.NormalizeAngle(GetComboBox31().Text)
-			Case GetComboBox3().Name
-				_rosePlot.BinOffsetData = ListSamples.NormalizeAngle(GetComboBox3().Text)
+				_rosePlot.ReferenceCircleLabelRadiusAdd = ListSamples.ClampAbsInteger(ComboBox27.Text, -500, 500)
+			Case ComboBox31.Name
+				_rosePlot.BinOffset = ListSamples.NormalizeAngle(ComboBox31.Text)
+			Case ComboBox3.Name
+				_rosePlot.BinOffsetData = ListSamples.NormalizeAngle(ComboBox3.Text)
 		End Select
 
 		' Every case that matched, and any combo name that matched no case, ends in a redraw.
@@ -123,18 +123,18 @@ Partial Public NotInheritable Class RosePlotFrm
 					StartPlotWorker()
 				End If
 			Case GetCheckedList2().Name
-				If (e.NewValue = CheckState.Unchecked) Then _rosePlot.Line(e.Index + 1).Active = CLng(0) : GetEighthPanel().Enabled = False Else _rosePlot.Line(e.Index + 1).Active = CLng(1) : GetEighthPanel().Enabled = True
+				If (e.NewValue = CheckState.Unchecked) Then _rosePlot.Line(e.Index + 1).Active = CLng(0) : EighthPanel.Enabled = False Else _rosePlot.Line(e.Index + 1).Active = CLng(1) : EighthPanel.Enabled = True
 				' Rebuilds the legend list after a line is switched on or off, before the redraw.
 				PopulateLegendList(_rosePlot.NumLines - 1)
 				StartPlotWorker()
 			Case GetCheckedList3().Name
-				If (e.NewValue = CheckState.Unchecked) Then _rosePlot.ExtraSymbols.Ref(e.Index + 1).Active = CLng(0) : GetPanel03().Enabled = False Else _rosePlot.ExtraSymbols.Ref(e.Index + 1).Active = CLng(1) : GetPanel03().Enabled = True
+				If (e.NewValue = CheckState.Unchecked) Then _rosePlot.ExtraSymbols.Ref(e.Index + 1).Active = CLng(0) : Panel03.Enabled = False Else _rosePlot.ExtraSymbols.Ref(e.Index + 1).Active = CLng(1) : Panel03.Enabled = True
 				' Legend symbols are refreshed so they follow the reference symbols that are now
 				' active.
 				UpdateLegendSymbols()
 				StartPlotWorker()
 			Case GetCheckedList4().Name
-				If (e.NewValue = CheckState.Unchecked) Then _rosePlot.Labs.Comments(e.Index + 1).Active = CLng(0) : GetPanel02().Enabled = False Else _rosePlot.Labs.Comments(e.Index + 1).Active = CLng(1) : GetPanel02().Enabled = True
+				If (e.NewValue = CheckState.Unchecked) Then _rosePlot.Labs.Comments(e.Index + 1).Active = CLng(0) : Panel02.Enabled = False Else _rosePlot.Labs.Comments(e.Index + 1).Active = CLng(1) : Panel02.Enabled = True
 				StartPlotWorker()
 		End Select
 	End Sub
