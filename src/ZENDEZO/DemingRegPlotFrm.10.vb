@@ -29,26 +29,26 @@ Partial Public NotInheritable Class DemingRegPlotFrm
         tb.Modified = False
 
         Select Case (CType(d, TextBox).Name)
-            Case CType(GetTextBox4(), Control).Name  ''''''line
+            Case CType(TextBox4, Control).Name  ''''''line
                 ' List SelectedIndex is zero-based and the plot collections are read one-based, so
                 ' 0 in the list is Line(1).
                 With Plot.Line(GetCheckedListBox05().SelectedIndex + 1)
-                    .X1 = CType(GetTextBox4(), TextBox).Text
+                    .X1 = CType(TextBox4, TextBox).Text
                 End With
 
-            Case CType(GetTextBox2(), Control).Name
+            Case CType(TextBox2, Control).Name
                 With Plot.Line(GetCheckedListBox05().SelectedIndex + 1)
-                    .X2 = CType(GetTextBox2(), TextBox).Text
+                    .X2 = CType(TextBox2, TextBox).Text
                 End With
 
-            Case CType(GetTextBox3(), Control).Name
+            Case CType(TextBox3, Control).Name
                 With Plot.Line(GetCheckedListBox05().SelectedIndex + 1)
-                    .Y1 = CType(GetTextBox3(), TextBox).Text
+                    .Y1 = CType(TextBox3, TextBox).Text
                 End With
 
-            Case CType(GetTextBox1(), Control).Name
+            Case CType(TextBox1, Control).Name
                 With Plot.Line(GetCheckedListBox05().SelectedIndex + 1)
-                    .Y2 = CType(GetTextBox1(), TextBox).Text
+                    .Y2 = CType(TextBox1, TextBox).Text
                 End With
 
             Case CType(GetTextBox5(), Control).Name  '''''text
@@ -58,61 +58,61 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                     GetCheckedListBox07().Items(GetCheckedListBox07().SelectedIndex) = CType(GetTextBox5(), TextBox).Text
                 End With
 
-            Case CType(GetTextBox7(), Control).Name
+            Case CType(TextBox7, Control).Name
                 ' A comment keeps one position per layout type, and only the slot for its current
                 ' LayType is written.
                 Plot.Labs.Comments(GetCheckedListBox07().SelectedIndex + 1). _
                         LocationV(Plot.Labs.Comments(GetCheckedListBox07().SelectedIndex + 1).LayType) = _
-                CType(GetTextBox7(), TextBox).Text
+                CType(TextBox7, TextBox).Text
 
-            Case CType(GetTextBox6(), Control).Name
+            Case CType(TextBox6, Control).Name
                 Plot.Labs.Comments(GetCheckedListBox07().SelectedIndex + 1). _
                         LocationH(Plot.Labs.Comments(GetCheckedListBox07().SelectedIndex + 1).LayType) = _
-                CType(GetTextBox6(), TextBox).Text
+                CType(TextBox6, TextBox).Text
 
-            Case CType(GetTextBox9(), Control).Name   ''''symbol 
+            Case CType(TextBox9, Control).Name   ''''symbol 
                 Dim sr As Integer = GetCheckedListBox06().SelectedIndex + 1
                 With Plot.ExtraSymbols.Ref(sr)
-                    .LocationX = CType(GetTextBox9(), TextBox).Text
+                    .LocationX = CType(TextBox9, TextBox).Text
                 End With
 
-            Case CType(GetTextBox8(), Control).Name
+            Case CType(TextBox8, Control).Name
                 Dim sr As Integer = GetCheckedListBox06().SelectedIndex + 1
                 With Plot.ExtraSymbols.Ref(sr)
-                    .LocationY = CType(GetTextBox8(), TextBox).Text
+                    .LocationY = CType(TextBox8, TextBox).Text
                 End With
 
-            Case CType(GetTextBox10(), Control).Name    ''''group legend 
+            Case CType(TextBox10, Control).Name    ''''group legend 
                 ' The list shows groups in display order, and GroupOrder turns the list position
                 ' into the GLab index.
                 Dim g As Integer = Plot.Legend.GroupOrder(GetCheckedListBox04().SelectedIndex + 1)
-                Plot.Legend.GLab(g).TxT.Text = CType(GetTextBox10(), TextBox).Text
+                Plot.Legend.GLab(g).TxT.Text = CType(TextBox10, TextBox).Text
 
-            Case CType(GetTextBoxNc1(), Control).Name
+            Case CType(TextBoxNc1, Control).Name
                 ' GroupIndexes maps the list position to the TLab entry, the same way _indexArrayC
                 ' and _indexArrayB do for VLab and SLab.
                 With Plot.Legend.TLab(GroupIndexes(GetCheckedListBox01().SelectedIndex + 1))
-                    .CombiningText = CType(GetTextBoxNc1(), TextBox).Text
+                    .CombiningText = CType(TextBoxNc1, TextBox).Text
                 End With
 
-            Case CType(ReadTextBox41(), Control).Name
-                Plot.Legend.VLab(_indexArrayC(GetCheckedListBox03().SelectedIndex + 1)).TxT.Text = CType(ReadTextBox41(), TextBox).Text
+            Case CType(TextBox41, Control).Name
+                Plot.Legend.VLab(_indexArrayC(GetCheckedListBox03().SelectedIndex + 1)).TxT.Text = CType(TextBox41, TextBox).Text
 
-            Case CType(ReadTextBox42(), Control).Name
-                Plot.Legend.SLab(_indexArrayB(GetCheckedListBox02().SelectedIndex + 1)).TxT.Text = CType(ReadTextBox42(), TextBox).Text
+            Case CType(TextBox42, Control).Name
+                Plot.Legend.SLab(_indexArrayB(GetCheckedListBox02().SelectedIndex + 1)).TxT.Text = CType(TextBox42, TextBox).Text
 
-            Case CType(GetTextBox01(), Control).Name  ''''group legend title 
+            Case CType(TextBox01, Control).Name  ''''group legend title 
                 Dim g As Integer = Plot.Legend.GroupOrder(GetCheckedListBox04().SelectedIndex + 1)
-                Plot.Legend.GLab(g).Title.Text = CType(GetTextBox01(), TextBox).Text
+                Plot.Legend.GLab(g).Title.Text = CType(TextBox01, TextBox).Text
 
-            Case CType(GetTextBox02(), Control).Name
-                Plot.Legend.TLab(GroupIndexes(GetCheckedListBox01().SelectedIndex + 1)).Title.Text = CType(GetTextBox02(), TextBox).Text
+            Case CType(TextBox02, Control).Name
+                Plot.Legend.TLab(GroupIndexes(GetCheckedListBox01().SelectedIndex + 1)).Title.Text = CType(TextBox02, TextBox).Text
 
-            Case CType(GetTextBox03(), Control).Name
-                Plot.Legend.VLab(_indexArrayC(GetCheckedListBox03().SelectedIndex + 1)).Title.Text = CType(GetTextBox03(), TextBox).Text
+            Case CType(TextBox03, Control).Name
+                Plot.Legend.VLab(_indexArrayC(GetCheckedListBox03().SelectedIndex + 1)).Title.Text = CType(TextBox03, TextBox).Text
 
-            Case CType(GetTextBox04(), Control).Name
-                Plot.Legend.SLab(_indexArrayB(GetCheckedListBox02().SelectedIndex + 1)).Title.Text = CType(GetTextBox04(), TextBox).Text
+            Case CType(TextBox04, Control).Name
+                Plot.Legend.SLab(_indexArrayB(GetCheckedListBox02().SelectedIndex + 1)).Title.Text = CType(TextBox04, TextBox).Text
 
             ' Any other box rebuilds the label list for the selected group instead of storing its
             ' text.

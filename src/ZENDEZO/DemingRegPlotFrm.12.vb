@@ -19,86 +19,86 @@ Partial Public NotInheritable Class DemingRegPlotFrm
             ' Buttons are matched by Name, so every radio button in this group needs a distinct
             ' name.
             Select Case CType(d, System.Windows.Forms.RadioButton).Name
-                Case GetRadioButton13().Name
+                Case RadioButton13.Name
                     ' Inside and Position are read as a pair, so the same Position code stands for
                     ' a different place when Inside is 1.
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 0
-                Case GetRadioButton12().Name
+                Case RadioButton12.Name
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 1
-                Case GetRadioButton11().Name
+                Case RadioButton11.Name
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 2
-                Case GetRadioButton10().Name
+                Case RadioButton10.Name
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 3
-                Case GetRadioButton9().Name
+                Case RadioButton9.Name
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 4
-                Case GetRadioButton8().Name
+                Case RadioButton8.Name
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 5
-                Case GetRadioButton4().Name
+                Case RadioButton4.Name
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 6
-                Case GetRadioButton3().Name
+                Case RadioButton3.Name
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 7
 
-                Case GetRadioButton2().Name
+                Case RadioButton2.Name
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 8
-                Case GetRadioButton7().Name
+                Case RadioButton7.Name
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 9
-                Case GetRadioButton6().Name
+                Case RadioButton6.Name
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 10
-                Case GetRadioButton5().Name
+                Case RadioButton5.Name
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 11
-                Case ReadRadioButton47().Name
+                Case RadioButton47.Name
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 13
-                Case ReadRadioButton46().Name
+                Case RadioButton46.Name
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 14
-                Case ReadRadioButton45().Name
+                Case RadioButton45.Name
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 15
-                Case ReadRadioButton44().Name
+                Case RadioButton44.Name
                     Plot.Legend.Inside = 0
                     Plot.Legend.Position = 16
 
                 ' The inside codes are 0 to 5, 7, 12 and 10, not a running sequence. Copy each
                 ' pair exactly when adding or moving a button.
-                Case GetRadioButton1().Name
+                Case RadioButton1.Name
                     Plot.Legend.Inside = 1
                     Plot.Legend.Position = 0
-                Case GetRadioButton21().Name
+                Case RadioButton21.Name
                     Plot.Legend.Inside = 1
                     Plot.Legend.Position = 1
-                Case GetRadioButton20().Name
+                Case RadioButton20.Name
                     Plot.Legend.Inside = 1
                     Plot.Legend.Position = 2
-                Case GetRadioButton16().Name
+                Case RadioButton16.Name
                     Plot.Legend.Inside = 1
                     Plot.Legend.Position = 3
-                Case GetRadioButton15().Name
+                Case RadioButton15.Name
                     Plot.Legend.Inside = 1
                     Plot.Legend.Position = 4
-                Case GetRadioButton14().Name
+                Case RadioButton14.Name
                     Plot.Legend.Inside = 1
                     Plot.Legend.Position = 5
-                Case GetRadioButton19().Name
+                Case RadioButton19.Name
                     Plot.Legend.Inside = 1
                     Plot.Legend.Position = 7
 
-                Case GetRadioButton18().Name
+                Case RadioButton18.Name
                     Plot.Legend.Inside = 1
                     Plot.Legend.Position = 12
-                Case GetRadioButton17().Name
+                Case RadioButton17.Name
                     Plot.Legend.Inside = 1
                     Plot.Legend.Position = 10
             End Select
@@ -116,82 +116,82 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 		' Most settings store the raw SelectedIndex, so the item order in each drop-down must
 		' match the codes the plot stores. Reordering list items changes saved meanings.
 		Select Case CType(d, System.Windows.Forms.ComboBox).Name
-			Case GetComboBoxNC3().Name
-				Plot.ConnFill.FillDirection = GetComboBoxNC3().SelectedIndex
-			Case get_ComboBox2().Name
-				Plot.DemingRegFill.FillDirection = get_ComboBox2().SelectedIndex
+			Case ComboBoxNC3.Name
+				Plot.ConnFill.FillDirection = ComboBoxNC3.SelectedIndex
+			Case ComboBox2.Name
+				Plot.DemingRegFill.FillDirection = ComboBox2.SelectedIndex
 
-            Case GetComboBoxNC5().Name
-                Plot.RegFill.FillDirection = GetComboBoxNC5().SelectedIndex
-            Case GetComboBoxNC2().Name
-                Plot.LoessFill.FillDirection = GetComboBoxNC2().SelectedIndex
-            Case GetComboBoxNC6().Name
-                Plot.MedSmoothFill.FillDirection = GetComboBoxNC6().SelectedIndex
-            Case GetComboBoxNC4().Name
-                Plot.PolyFill.FillDirection = GetComboBoxNC4().SelectedIndex
-            Case GetComboBoxNC8().Name
-                Plot.Line45FillDirection = GetComboBoxNC8().SelectedIndex
-            Case GetComboBoxNC7().Name
-                Plot.SplineFill.FillDirection = GetComboBoxNC7().SelectedIndex
+            Case ComboBoxNC5.Name
+                Plot.RegFill.FillDirection = ComboBoxNC5.SelectedIndex
+            Case ComboBoxNC2.Name
+                Plot.LoessFill.FillDirection = ComboBoxNC2.SelectedIndex
+            Case ComboBoxNC6.Name
+                Plot.MedSmoothFill.FillDirection = ComboBoxNC6.SelectedIndex
+            Case ComboBoxNC4.Name
+                Plot.PolyFill.FillDirection = ComboBoxNC4.SelectedIndex
+            Case ComboBoxNC8.Name
+                Plot.Line45FillDirection = ComboBoxNC8.SelectedIndex
+            Case ComboBoxNC7.Name
+                Plot.SplineFill.FillDirection = ComboBoxNC7.SelectedIndex
 
-            Case GetMethodComboBox().Name
-                Plot.ConnLine.Option1 = GetMethodComboBox().SelectedIndex
-            Case GetComboBox55().Name
-                Plot.Legend.VLabColorSource = GetComboBox55().SelectedIndex
-            Case ReadComboBox27().Name
-                Plot.Legend.VLabWidthSource = ReadComboBox27().SelectedIndex
+            Case MethodComboBox.Name
+                Plot.ConnLine.Option1 = MethodComboBox.SelectedIndex
+            Case ComboBox55.Name
+                Plot.Legend.VLabColorSource = ComboBox55.SelectedIndex
+            Case ComboBox27.Name
+                Plot.Legend.VLabWidthSource = ComboBox27.SelectedIndex
                 ' A width source of 0 disables the width panel, and any other source enables it.
                 If Plot.Legend.VLabWidthSource = 0 Then
-                    ReadPanel21().Enabled = False
+                    Panel21.Enabled = False
                 Else
-                    ReadPanel21().Enabled = True
+                    Panel21.Enabled = True
                 End If
-            Case GetComboBox6().Name
-                Plot.Legend.SLabColorSource = GetComboBox6().SelectedIndex
-            Case GetComboBox9().Name
-                Plot.Legend.ActiveOnlyIfMultiGroups = GetComboBox9().SelectedIndex
-            Case GetLegendComboBox6().Name
+            Case ComboBox6.Name
+                Plot.Legend.SLabColorSource = ComboBox6.SelectedIndex
+            Case ComboBox9.Name
+                Plot.Legend.ActiveOnlyIfMultiGroups = ComboBox9.SelectedIndex
+            Case LegendComboBox6.Name
                 ' The list's SelectedIndex is zero-based, and one is added before looking up
                 ' GroupIndexes. For example, the third item (index 2) reads GroupIndexes(3). With
                 ' nothing selected, GroupIndexes(0) is read.
                 nIndex = GetCheckedListBox01().SelectedIndex + 1
                 nI = GroupIndexes(nIndex)
                 With Plot.Legend.TLab(nI)
-                    .ShowSymbols = GetLegendComboBox6().SelectedIndex
+                    .ShowSymbols = LegendComboBox6.SelectedIndex
                 End With
-            Case GetLegendComboBox7().Name
+            Case LegendComboBox7.Name
                 nIndex = GetCheckedListBox01().SelectedIndex + 1
                 nI = GroupIndexes(nIndex)
                 With Plot.Legend.TLab(nI)
-                    .LabelOrder = GetLegendComboBox7().SelectedIndex
+                    .LabelOrder = LegendComboBox7.SelectedIndex
                 End With
-            Case GetComboBoxNc9().Name
-                Plot.Legend.EntryDirection = GetComboBoxNc9().SelectedIndex
-            Case GetLegendComboBox8().Name
-                Plot.Legend.NumColumns = GetLegendComboBox8().SelectedIndex
+            Case ComboBoxNc9.Name
+                Plot.Legend.EntryDirection = ComboBoxNc9.SelectedIndex
+            Case LegendComboBox8.Name
+                Plot.Legend.NumColumns = LegendComboBox8.SelectedIndex
 
-            Case GetComboBox32().Name
-                Plot.Legend.TLabColorSource = GetComboBox32().SelectedIndex
-            Case GetComboBox22().Name
-                Plot.Legend.TLabWidthSource = GetComboBox22().SelectedIndex
+            Case ComboBox32.Name
+                Plot.Legend.TLabColorSource = ComboBox32.SelectedIndex
+            Case ComboBox22.Name
+                Plot.Legend.TLabWidthSource = ComboBox22.SelectedIndex
                 If Plot.Legend.TLabWidthSource = 0 Then
-                    GetPanel52().Enabled = False
+                    Panel52.Enabled = False
                 Else
-                    GetPanel52().Enabled = True
+                    Panel52.Enabled = True
                 End If
 
-            Case GetComboBox1().Name
-                Plot.Legend.GLabColorSource = GetComboBox1().SelectedIndex
-            Case GetLegendComboBox2().Name
-                Plot.Legend.GLabUseActualSymSize = GetLegendComboBox2().SelectedIndex
-            Case GetLegendComboBox3().Name
-                Plot.Legend.GLabSymDisplayType = GetLegendComboBox3().SelectedIndex
-            Case GetLegendComboBox5().Name
-                Plot.Legend.SLabUseActualSymSize = GetLegendComboBox5().SelectedIndex
-            Case GetLegendComboBox4().Name
-                Plot.Legend.SLabDisplayAsSquares = GetLegendComboBox4().SelectedIndex
-            Case GetComboBoxNc1().Name
-                Plot.Legend.VertSpacingType = GetComboBoxNc1().SelectedIndex
+            Case ComboBox1.Name
+                Plot.Legend.GLabColorSource = ComboBox1.SelectedIndex
+            Case LegendComboBox2.Name
+                Plot.Legend.GLabUseActualSymSize = LegendComboBox2.SelectedIndex
+            Case LegendComboBox3.Name
+                Plot.Legend.GLabSymDisplayType = LegendComboBox3.SelectedIndex
+            Case LegendComboBox5.Name
+                Plot.Legend.SLabUseActualSymSize = LegendComboBox5.SelectedIndex
+            Case LegendComboBox4.Name
+                Plot.Legend.SLabDisplayAsSquares = LegendComboBox4.SelectedIndex
+            Case ComboBoxNc1.Name
+                Plot.Legend.VertSpacingType = ComboBoxNc1.SelectedIndex
 
 
             Case ComboBox2().Name
@@ -210,24 +210,24 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 
             Case ComboBox1().Name
                 ApplyAxisScale(0)
-            Case GetComboBox08().Name
+            Case ComboBox08.Name
                 ' Axes 0 and 1 share a log base and format in the same way as axes 2 and 3.
                 With Plot.Axis(0)
-                    .LogBaseId = GetComboBox08().SelectedIndex
+                    .LogBaseId = ComboBox08.SelectedIndex
                     Plot.Axis(1).LogBaseId = Plot.Axis(0).LogBaseId
                 End With
 
 
-            Case GetComboBox09().Name
+            Case ComboBox09.Name
                 With Plot.Axis(0)
-                    .LogFormat = GetComboBox09().SelectedIndex
+                    .LogFormat = ComboBox09.SelectedIndex
                     Plot.Axis(1).LogFormat = Plot.Axis(0).LogFormat
                 End With
 
-            Case GetComboBox05().Name
+            Case ComboBox05.Name
                 ApplyAxisScale(1)
-            Case get_ComboBox1().Name
-                Plot.DataLabelPosition = get_ComboBox1().SelectedIndex
+            Case ComboBox1.Name
+                Plot.DataLabelPosition = ComboBox1.SelectedIndex
 		End Select
 
 		' This runs after every handled change, and also for a combo whose name matches no case.

@@ -106,42 +106,42 @@ Partial Public NotInheritable Class DemingRegPlotFrm
       Case GetSplitButton14().Name
         lineButton = GetSplitButton14()
         PlotRenderer3.DrawLinePreview(tempIndex, lineButton, Plot.PlotData.BackgroundFrame)
-        SetSplitButton2(lineButton)
+        SplitButton2 = lineButton
 
       Case GetSplitButton13().Name
         lineButton = GetSplitButton13()
         PlotRenderer3.DrawLinePreview(tempIndex, lineButton, Plot.Line45.Line)
-        SetSplitButton1(lineButton)
+        SplitButton1 = lineButton
 
       Case ExportSplitButton().Name
         lineButton = ExportSplitButton()
         PlotRenderer3.DrawLinePreview(tempIndex, lineButton, Plot.Axis(0).Line)
-        SetExportSplitButton(lineButton)
+        ExportSplitButton = lineButton
 
       Case GetSplitButton1().Name
         lineButton = GetSplitButton1()
         PlotRenderer3.DrawLinePreview(tempIndex, lineButton, Plot.Axis(1).Line)
-        SetSplitButton12(lineButton)
+        SplitButton12 = lineButton
 
       Case GetSplitButton2().Name
         lineButton = GetSplitButton2()
         PlotRenderer3.DrawLinePreview(tempIndex, lineButton, Plot.Axis(2).Line)
-        SetSplitButton22(lineButton)
+        SplitButton22 = lineButton
 
       Case PrintSplitButton().Name
         lineButton = PrintSplitButton()
         PlotRenderer3.DrawLinePreview(tempIndex, lineButton, Plot.Axis(3).Line)
-        SetPrintSplitButton(lineButton)
+        PrintSplitButton = lineButton
 
       Case GetSplitButton32().Name
         lineButton = GetSplitButton32()
         PlotRenderer3.DrawLinePreview(tempIndex, lineButton, Plot.Legend.Frame)
-        SetSplitButton33(lineButton)
+        SplitButton33 = lineButton
 
       Case ViewSplitButton().Name
         lineButton = ViewSplitButton()
         PlotRenderer3.DrawLinePreview(tempIndex, lineButton, Plot.Axis(0).GridMajor.Line)
-        SetViewSplitButton(lineButton)
+        ViewSplitButton = lineButton
         ' One button sets the major grid style of both axis 0 and axis 1, so axis 1 always takes a
         ' clone of axis 0's line after the preview.
         Plot.Axis(1).GridMajor.Line = CType(Plot.Axis(0).GridMajor.Line.Clone, LegendStructures.LineGroupsStructure)
@@ -149,55 +149,55 @@ Partial Public NotInheritable Class DemingRegPlotFrm
       Case ZoomSplitButton().Name
         lineButton = ZoomSplitButton()
         PlotRenderer3.DrawLinePreview(tempIndex, lineButton, Plot.Axis(0).GridMinor.Line)
-        SetZoomSplitButton(lineButton)
+        ZoomSplitButton = lineButton
         ' Axis 1's minor grid follows axis 0's the same way.
         Plot.Axis(1).GridMinor.Line = CType(Plot.Axis(0).GridMinor.Line.Clone, LegendStructures.LineGroupsStructure)
 
       Case LayoutSplitButton().Name
         lineButton = LayoutSplitButton()
         PlotRenderer3.DrawLinePreview(tempIndex, lineButton, Plot.Axis(3).GridMajor.Line)
-        SetLayoutSplitButton(lineButton)
+        LayoutSplitButton = lineButton
         ' Here axis 3 is the source and axis 2 takes its clone.
         Plot.Axis(2).GridMajor.Line = CType(Plot.Axis(3).GridMajor.Line.Clone, LegendStructures.LineGroupsStructure)
 
       Case HistorySplitButton().Name
         lineButton = HistorySplitButton()
         PlotRenderer3.DrawLinePreview(tempIndex, lineButton, Plot.Axis(3).GridMinor.Line)
-        SetHistorySplitButton(lineButton)
+        HistorySplitButton = lineButton
         ' Axis 2's minor grid follows axis 3 in the same way.
         Plot.Axis(2).GridMinor.Line = CType(Plot.Axis(3).GridMinor.Line.Clone, LegendStructures.LineGroupsStructure)
 
       Case CopySplitButton().Name
         lineButton = CopySplitButton()
         PlotRenderer3.DrawLinePreview(tempIndex, lineButton, Plot.GridLine1(1).Line)
-        SetCopySplitButton(lineButton)
+        CopySplitButton = lineButton
 
       Case SaveSplitButton().Name
         lineButton = SaveSplitButton()
         PlotRenderer3.DrawLinePreview(tempIndex, lineButton, Plot.GridLine2(1).Line)
-        SetSaveSplitButton(lineButton)
+        SaveSplitButton = lineButton
 
       Case HelpSplitButton().Name
         lineButton = HelpSplitButton()
         PlotRenderer3.DrawLinePreview(tempIndex, lineButton, Plot.GridLine1(0).Line)
-        SetHelpSplitButton(lineButton)
+        HelpSplitButton = lineButton
 
       Case ToolsSplitButton().Name
         lineButton = ToolsSplitButton()
         PlotRenderer3.DrawLinePreview(tempIndex, lineButton, Plot.GridLine2(0).Line)
-        SetToolsSplitButton(lineButton)
+        ToolsSplitButton = lineButton
 
       Case GetSplitButton12().Name
         lineButton = GetSplitButton12()
         ' The styled line is the one picked in the checked list box, shifted by one, as with the
         ' button index.
         PlotRenderer3.DrawLinePreview(tempIndex, lineButton, Plot.Line(GetCheckedListBox05().SelectedIndex + 1).Line)
-        SetSplitButton13(lineButton)
+        SplitButton13 = lineButton
 
       Case SplitButton1().Name
         lineButton = SplitButton1()
         PlotRenderer3.DrawLinePreview(tempIndex, lineButton, Plot.SunFlower.Line)
-        SplitButton1(lineButton)
+        SplitButton1 = lineButton
 
     End Select
 

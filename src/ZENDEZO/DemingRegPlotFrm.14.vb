@@ -25,40 +25,40 @@ Partial Public NotInheritable Class DemingRegPlotFrm
         Select Case d1.Name
             Case GetSplitButton13().Name
                 SelectedItemCode = 300
-                title = GetCheckBoxNC8().Text & Reporting.StringTable.ReadString(55239)
+                title = CheckBoxNC8.Text & Reporting.StringTable.ReadString(55239)
                 btn = GetSplitButton13()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.Line45.Line, Plot.Line45.LineAddEnds, LineDrawMode)
-                SetSplitButton1(CType(btn, RenlevoControls.SplitButton))
+                SplitButton1 = CType(btn, RenlevoControls.SplitButton)
             Case ExportSplitButton().Name
                 SelectedItemCode = 301
                 title = Reporting.StringTable.ReadString(55254)
                 btn = ExportSplitButton()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.Axis(0).Line, Plot.Axis(0).LineAddEnds, LineDrawMode)
-                SetExportSplitButton(CType(btn, RenlevoControls.SplitButton))
+                ExportSplitButton = CType(btn, RenlevoControls.SplitButton)
             Case GetSplitButton1().Name
                 SelectedItemCode = 302
                 title = Reporting.StringTable.ReadString(55297)
                 btn = GetSplitButton1()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.Axis(1).Line, Plot.Axis(1).LineAddEnds, LineDrawMode)
-                SetSplitButton12(CType(btn, RenlevoControls.SplitButton))
+                SplitButton12 = CType(btn, RenlevoControls.SplitButton)
             Case GetSplitButton2().Name
                 SelectedItemCode = 303
                 title = Reporting.StringTable.ReadString(55342)
                 btn = GetSplitButton2()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.Axis(2).Line, Plot.Axis(2).LineAddEnds, LineDrawMode)
-                SetSplitButton22(CType(btn, RenlevoControls.SplitButton))
+                SplitButton22 = CType(btn, RenlevoControls.SplitButton)
             Case PrintSplitButton().Name
                 SelectedItemCode = 304
                 title = Reporting.StringTable.ReadString(55383)
                 btn = PrintSplitButton()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.Axis(3).Line, Plot.Axis(3).LineAddEnds, LineDrawMode)
-                SetPrintSplitButton(CType(btn, RenlevoControls.SplitButton))
+                PrintSplitButton = CType(btn, RenlevoControls.SplitButton)
             Case ViewSplitButton().Name
                 SelectedItemCode = 305
                 title = Reporting.StringTable.ReadString(55430)
                 btn = ViewSplitButton()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.Axis(0).GridMajor.Line, Plot.Axis(0).GridMajor.LineAddEnds, LineDrawMode)
-                SetViewSplitButton(CType(btn, RenlevoControls.SplitButton))
+                ViewSplitButton = CType(btn, RenlevoControls.SplitButton)
                 ' The edited major-grid style of axis 0 is cloned onto axis 1, so both axes draw
                 ' alike. Each owns its own instance, so a later edit to one does not change the
                 ' other.
@@ -68,7 +68,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                 title = Reporting.StringTable.ReadString(55499)
                 btn = ZoomSplitButton()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.Axis(0).GridMinor.Line, Plot.Axis(0).GridMinor.LineAddEnds, LineDrawMode)
-                SetZoomSplitButton(CType(btn, RenlevoControls.SplitButton))
+                ZoomSplitButton = CType(btn, RenlevoControls.SplitButton)
                 ' The minor grid follows the same rule: axis 1 takes a clone of axis 0's style
                 ' after the dialog closes.
                 Plot.Axis(1).GridMinor.Line = CType(Plot.Axis(0).GridMinor.Line.Clone(), Reporting.LegendStructures.LineGroupsStructure)
@@ -77,19 +77,19 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                 title = Reporting.StringTable.ReadString(55568)
                 btn = CopySplitButton()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.GridLine1(1).Line, Plot.GridLine1(1).LineAddEnds, LineDrawMode)
-                SetCopySplitButton(CType(btn, RenlevoControls.SplitButton))
+                CopySplitButton = CType(btn, RenlevoControls.SplitButton)
             Case SaveSplitButton().Name
                 SelectedItemCode = 310
                 title = Reporting.StringTable.ReadString(55635)
                 btn = SaveSplitButton()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.GridLine2(1).Line, Plot.GridLine2(1).LineAddEnds, LineDrawMode)
-                SetSaveSplitButton(CType(btn, RenlevoControls.SplitButton))
+                SaveSplitButton = CType(btn, RenlevoControls.SplitButton)
             Case LayoutSplitButton().Name
                 SelectedItemCode = 307
                 title = Reporting.StringTable.ReadString(55702)
                 btn = LayoutSplitButton()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.Axis(3).GridMajor.Line, Plot.Axis(3).GridMajor.LineAddEnds, LineDrawMode)
-                SetLayoutSplitButton(CType(btn, RenlevoControls.SplitButton))
+                LayoutSplitButton = CType(btn, RenlevoControls.SplitButton)
                 ' Axes 3 and 2 are paired the same way. Axis 3 is edited, then cloned onto axis 2,
                 ' so the clone must come after the dialog.
                 Plot.Axis(2).GridMajor.Line = CType(Plot.Axis(3).GridMajor.Line.Clone(), Reporting.LegendStructures.LineGroupsStructure)
@@ -98,7 +98,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                 title = Reporting.StringTable.ReadString(55771)
                 btn = HistorySplitButton()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.Axis(3).GridMinor.Line, Plot.Axis(3).GridMinor.LineAddEnds, LineDrawMode)
-                SetHistorySplitButton(CType(btn, RenlevoControls.SplitButton))
+                HistorySplitButton = CType(btn, RenlevoControls.SplitButton)
                 ' The minor grid of axis 2 is overwritten with a clone of axis 3's, so a separate
                 ' edit on axis 2 would not survive.
                 Plot.Axis(2).GridMinor.Line = CType(Plot.Axis(3).GridMinor.Line.Clone(), Reporting.LegendStructures.LineGroupsStructure)
@@ -109,25 +109,25 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                 title = Reporting.StringTable.ReadString(55568)
                 btn = HelpSplitButton()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.GridLine1(0).Line, Plot.GridLine1(0).LineAddEnds, LineDrawMode)
-                SetHelpSplitButton(CType(btn, RenlevoControls.SplitButton))
+                HelpSplitButton = CType(btn, RenlevoControls.SplitButton)
             Case ToolsSplitButton().Name
                 SelectedItemCode = 312
                 title = Reporting.StringTable.ReadString(55840)
                 btn = ToolsSplitButton()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.GridLine2(0).Line, Plot.GridLine2(0).LineAddEnds, LineDrawMode)
-                SetToolsSplitButton(CType(btn, RenlevoControls.SplitButton))
+                ToolsSplitButton = CType(btn, RenlevoControls.SplitButton)
             Case GetSplitButton14().Name
                 SelectedItemCode = 329
                 title = Reporting.StringTable.ReadString(55907)
                 btn = GetSplitButton14()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.PlotData.BackgroundFrame, Plot.PlotData.BackgroundFrameAddEnds, LineDrawMode)
-                SetSplitButton2(CType(btn, RenlevoControls.SplitButton))
+                SplitButton2 = CType(btn, RenlevoControls.SplitButton)
             Case GetSplitButton32().Name
                 SelectedItemCode = 319
                 title = Reporting.StringTable.ReadString(55964)
                 btn = GetSplitButton32()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.Legend.Frame, Plot.Legend.FrameAddEnds, LineDrawMode)
-                SetSplitButton33(CType(btn, RenlevoControls.SplitButton))
+                SplitButton33 = CType(btn, RenlevoControls.SplitButton)
             Case GetSplitButton12().Name
                 ' The list is zero-based but Plot.Line is indexed from 1, e.g. the third entry
                 ' (0-based 2) edits Plot.Line(3). With nothing selected SelectedIndex is -1, so
@@ -139,13 +139,13 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                 title = Reporting.StringTable.ReadString(56013) & index.ToString() & Reporting.StringTable.ReadString(55239)
                 btn = GetSplitButton12()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.Line(index).Line, Plot.Line(index).LineAddEnds, LineDrawMode)
-                SetSplitButton13(CType(btn, RenlevoControls.SplitButton))
+                SplitButton13 = CType(btn, RenlevoControls.SplitButton)
             Case SplitButton1().Name
                 SelectedItemCode = 328
                 title = Reporting.StringTable.ReadString(56044)
                 btn = SplitButton1()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.SunFlower.Line, Plot.SunFlower.LineAddEnds, LineDrawMode)
-                SplitButton1(CType(btn, RenlevoControls.SplitButton))
+                SplitButton1 = CType(btn, RenlevoControls.SplitButton)
         End Select
         ' This runs for every sender, including one that matches no case.
         PlotBtnsDefineSave()
@@ -180,11 +180,11 @@ Partial Public NotInheritable Class DemingRegPlotFrm
             Case GetSplitButton38().Name
                 sb = GetSplitButton38()
                 Reporting.PlotRenderer3.UpdateSplitButtonImage(1, index, sb, Plot.Legend.Fill)
-                SetSplitButton39(sb)
+                SplitButton39 = sb
             Case GetSplitButton23().Name
                 sb = GetSplitButton23()
                 Reporting.PlotRenderer3.UpdateSplitButtonImage(1, index, sb, Plot.Line45Fill)
-                SetSplitButton23(sb)
+                SplitButton23 = sb
         End Select
         PlotBtnsDefineSave()
     End Sub
@@ -208,12 +208,12 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                 SelectedItemCode = 43
                 btn = GetSplitButton38()
                 Reporting.PlotRenderer3.EditFill(btn, Plot.Legend.Fill, LineDrawMode)
-                SetSplitButton39(CType(btn, RenlevoControls.SplitButton))
+                SplitButton39 = CType(btn, RenlevoControls.SplitButton)
             Case GetSplitButton23().Name
                 SelectedItemCode = 50
                 btn = GetSplitButton23()
                 Reporting.PlotRenderer3.EditFill(btn, Plot.Line45Fill, LineDrawMode)
-                SetSplitButton23(CType(btn, RenlevoControls.SplitButton))
+                SplitButton23 = CType(btn, RenlevoControls.SplitButton)
         End Select
         PlotBtnsDefineSave()
     End Sub

@@ -33,45 +33,45 @@ Partial Public Class DemingRegPlotFrm
       End If
       With Plot.Legend.GLab(PlotCount)
          If .CustomFont = 0 Then
-            GetCheckBox22().Checked = False
+            CheckBox22.Checked = False
          Else
-            GetCheckBox22().Checked = True
+            CheckBox22.Checked = True
          End If
          If .CustomLabel = 0 Then
-            GetCheckBox14().Checked = False
+            CheckBox14.Checked = False
          Else
-            GetCheckBox14().Checked = True
+            CheckBox14.Checked = True
          End If
          If .CustomLayout = 0 Then
-            GetCheckBox3().Checked = False
+            CheckBox3.Checked = False
          Else
-            GetCheckBox3().Checked = True
+            CheckBox3.Checked = True
          End If
          If .CustomTitle = 0 Then
-            GetCheckBox082().Checked = False
+            CheckBox082.Checked = False
          Else
-            GetCheckBox082().Checked = True
+            CheckBox082.Checked = True
          End If
          If .CustomSize = 0 Then
-            GetCheckBoxNc1().Checked = False
+            CheckBoxNc1.Checked = False
          Else
-            GetCheckBoxNc1().Checked = True
+            CheckBoxNc1.Checked = True
          End If
 
          If .NewColumn = 0 Then
-            GetCheckBoxNc6().Checked = False
+            CheckBoxNc6.Checked = False
          Else
-            GetCheckBoxNc6().Checked = True
+            CheckBoxNc6.Checked = True
          End If
          If .ShowVertSpace = 0 Then
-            GetCheckBox042().Checked = False
+            CheckBox042.Checked = False
          Else
-            GetCheckBox042().Checked = True
+            CheckBox042.Checked = True
          End If
-         GetTextBox10().Text = .TxT.Text
-         GetTextBox01().Text = .Title.Text
-         GetSpinBox35().Value = CDec(.SymbolSize)
-         GetSpinBox01().Value = CDec(.VerticalSpace)
+         TextBox10.Text = .TxT.Text
+         TextBox01.Text = .Title.Text
+         SpinBox35.Value = CDec(.SymbolSize)
+         SpinBox01.Value = CDec(.VerticalSpace)
       End With
    End Sub
    Private Sub OnLineSelectionChanged(ByVal Sender As System.Object, ByVal e As System.EventArgs)
@@ -89,13 +89,13 @@ Partial Public Class DemingRegPlotFrm
          GetPanel8().Enabled = True
       End If
       With Plot.Line(Lineno)
-         GetTextBox4().Text = .X1
-         GetTextBox2().Text = .X2
-         GetTextBox3().Text = .Y1
-         GetTextBox1().Text = .Y2
+         TextBox4.Text = .X1
+         TextBox2.Text = .X2
+         TextBox3.Text = .Y1
+         TextBox1.Text = .Y2
          Dim LineButton As RenlevoControls.SplitButton = GetSplitButton12()
          PlotRenderer3.DrawLinePreview(0, LineButton, .Line)
-         SetSplitButton13(LineButton)
+         SplitButton13 = LineButton
       End With
    End Sub
    Private Sub OnCommentSelectionChanged(ByVal Sender As System.Object, ByVal e As System.EventArgs)
@@ -113,11 +113,11 @@ Partial Public Class DemingRegPlotFrm
             GetTextBox5().Text = .Text
             ' Position, rotation and shift are stored per layout type, so only the values for the
             ' current LayType are shown.
-            GetTextBox7().Text = .LocationV(.LayType)
-            GetTextBox6().Text = .LocationH(.LayType)
-            GetSpinBox12().Value = CDec(.Rotation(.LayType))
-            GetSpinBox2().Value = CDec(.ShiftV(.LayType))
-            GetSpinBox3().Value = CDec(.ShiftH(.LayType))
+            TextBox7.Text = .LocationV(.LayType)
+            TextBox6.Text = .LocationH(.LayType)
+            SpinBox12.Value = CDec(.Rotation(.LayType))
+            SpinBox2.Value = CDec(.ShiftV(.LayType))
+            SpinBox3.Value = CDec(.ShiftH(.LayType))
 
             ShowMInfo()
          End With
@@ -166,7 +166,7 @@ Partial Public Class DemingRegPlotFrm
          ' ninfo(0). The combo is refilled here, before its Text is set from the label further
          ' down.
          ChartHelpers.FillComboFromDelimited(TextOptions, ninfo(position - 1))
-         SetComboBox42(CType(TextOptions, RenlevoControls.ComboBoxNC))
+         ComboBox42 = CType(TextOptions, RenlevoControls.ComboBoxNC)
          With Plot.Legend.TLab(position)
             If Not GroupOn Then
                .Show = 0
@@ -178,54 +178,54 @@ Partial Public Class DemingRegPlotFrm
                GetPanel072().Enabled = True
             End If
             If .ShowByGroups = 0 Then
-               ReadCheckBox43().Checked = False
+               CheckBox43.Checked = False
             Else
-               ReadCheckBox43().Checked = True
+               CheckBox43.Checked = True
             End If
             If .CustomFont = 0 Then
-               GetCheckBox210().Checked = False
+               CheckBox210.Checked = False
             Else
-               GetCheckBox210().Checked = True
+               CheckBox210.Checked = True
             End If
 
             If .CustomLayout = 0 Then
-               GetCheckBox111().Checked = False
+               CheckBox111.Checked = False
             Else
-               GetCheckBox111().Checked = True
+               CheckBox111.Checked = True
             End If
             If .CustomTitle = 0 Then
-               GetCheckBox092().Checked = False
+               CheckBox092.Checked = False
             Else
-               GetCheckBox092().Checked = True
+               CheckBox092.Checked = True
             End If
             If .CustomWidth = 0 Then
-               GetCheckBox42().Checked = False
+               CheckBox42.Checked = False
             Else
-               GetCheckBox42().Checked = True
+               CheckBox42.Checked = True
             End If
             If .CustomLength = 0 Then
-               GetCheckBox34().Checked = False
+               CheckBox34.Checked = False
             Else
-               GetCheckBox34().Checked = True
+               CheckBox34.Checked = True
             End If
-            GetComboBoxNc6().SelectedIndex = .ShowSymbols
-            GetComboBoxNc7().SelectedIndex = .LabelOrder
-            GetTextBoxNc1().Text = .CombiningText
+            ComboBoxNC6.SelectedIndex = .ShowSymbols
+            ComboBoxNC7.SelectedIndex = .LabelOrder
+            TextBoxNc1.Text = .CombiningText
             If .NewColumn = 0 Then
-               GetCheckBox033().Checked = False
+               CheckBox033.Checked = False
             Else
-               GetCheckBox033().Checked = True
+               CheckBox033.Checked = True
             End If
             If .ShowVertSpace = 0 Then
-               GetCheckBox052().Checked = False
+               CheckBox052.Checked = False
             Else
-               GetCheckBox052().Checked = True
+               CheckBox052.Checked = True
             End If
-            GetTextBox02().Text = .Title.Text
+            TextBox02.Text = .Title.Text
             GetComboBox44().Text = .TxT.Text
-            GetSpinBox24().Value = CDec(.Width)
-            GetSpinBox32().Value = CDec(.Length)
-            GetSpinBox02().Value = CDec(.VerticalSpace)
+            SpinBox24.Value = CDec(.Width)
+            SpinBox32.Value = CDec(.Length)
+            SpinBox02.Value = CDec(.VerticalSpace)
             ShowMInfo()
          End With
       End If
@@ -249,45 +249,45 @@ Partial Public Class DemingRegPlotFrm
                ReadPanel05().Enabled = True
             End If
             If .CustomFont = 0 Then
-               ReadCheckBox18().Checked = False
+               CheckBox18.Checked = False
             Else
-               ReadCheckBox18().Checked = True
+               CheckBox18.Checked = True
             End If
             If .CustomLayout = 0 Then
-               ReadCheckBox17().Checked = False
+               CheckBox17.Checked = False
             Else
-               ReadCheckBox17().Checked = True
+               CheckBox17.Checked = True
             End If
             If .CustomTitle = 0 Then
-               GetCheckBox10().Checked = False
+               CheckBox10.Checked = False
             Else
-               GetCheckBox10().Checked = True
+               CheckBox10.Checked = True
             End If
             If .CustomWidth = 0 Then
-               ReadCheckBox16().Checked = False
+               CheckBox16.Checked = False
             Else
-               ReadCheckBox16().Checked = True
+               CheckBox16.Checked = True
             End If
             If .CustomLength = 0 Then
-               ReadCheckBox15().Checked = False
+               CheckBox15.Checked = False
             Else
-               ReadCheckBox15().Checked = True
+               CheckBox15.Checked = True
             End If
             If .NewColumn = 0 Then
-               GetCheckBoxNc2().Checked = False
+               CheckBoxNc2.Checked = False
             Else
-               GetCheckBoxNc2().Checked = True
+               CheckBoxNc2.Checked = True
             End If
             If .ShowVertSpace = 0 Then
-               GetCheckBox062().Checked = False
+               CheckBox062.Checked = False
             Else
-               GetCheckBox062().Checked = True
+               CheckBox062.Checked = True
             End If
-            ReadTextBox41().Text = .TxT.Text
-            GetTextBox03().Text = .Title.Text
-            ReadSpinBox09().Value = CDec(.Width)
-            ReadSpinBox07().Value = CDec(.Length)
-            GetSpinBox03().Value = CDec(.VerticalSpace)
+            TextBox41.Text = .TxT.Text
+            TextBox03.Text = .Title.Text
+            SpinBox09.Value = CDec(.Width)
+            SpinBox07.Value = CDec(.Length)
+            SpinBox03.Value = CDec(.VerticalSpace)
          End With
       End If
    End Sub
@@ -310,28 +310,28 @@ Partial Public Class DemingRegPlotFrm
                ReadPanel30().Enabled = True
             End If
             If .CustomFont = 0 Then
-               ReadCheckBox37().Checked = False
+               CheckBox37.Checked = False
             Else
-               ReadCheckBox37().Checked = True
+               CheckBox37.Checked = True
             End If
             If .CustomLayout = 0 Then
-               ReadCheckBox36().Checked = False
+               CheckBox36.Checked = False
             Else
-               ReadCheckBox36().Checked = True
+               CheckBox36.Checked = True
             End If
             If .CustomTitle = 0 Then
-               GetCheckBox11().Checked = False
+               CheckBox11.Checked = False
             Else
-               GetCheckBox11().Checked = True
+               CheckBox11.Checked = True
             End If
             If .CustomSize = 0 Then
-               GetCheckBoxNc5().Checked = False
+               CheckBoxNc5.Checked = False
             Else
-               GetCheckBoxNc5().Checked = True
+               CheckBoxNc5.Checked = True
             End If
 
-            ReadTextBox42().Text = .TxT.Text
-            GetTextBox04().Text = .Title.Text
+            TextBox42.Text = .TxT.Text
+            TextBox04.Text = .Title.Text
             If .SymbolSize > 0 Then
                GetSpinBoxNc9().Value = CDec(.SymbolSize)
             Else
@@ -341,16 +341,16 @@ Partial Public Class DemingRegPlotFrm
                GetSpinBoxNc9().Value = CDec(.SymbolSize)
             End If
             If .NewColumn = 0 Then
-               GetCheckBoxNc3().Checked = False
+               CheckBoxNc3.Checked = False
             Else
-               GetCheckBoxNc3().Checked = True
+               CheckBoxNc3.Checked = True
             End If
             If .ShowVertSpace = 0 Then
-               GetCheckBox07().Checked = False
+               CheckBox07.Checked = False
             Else
-               GetCheckBox07().Checked = True
+               CheckBox07.Checked = True
             End If
-            GetSpinBox04().Value = CDec(.VerticalSpace)
+            SpinBox04.Value = CDec(.VerticalSpace)
             ' While _flagD is set, the options display is not refreshed.
             If Not _flagD Then DisplayOptions()
          End With
@@ -368,8 +368,8 @@ Partial Public Class DemingRegPlotFrm
          Else
             GetPanel42().Enabled = True
          End If
-         GetTextBox9().Text = .LocationX
-         GetTextBox8().Text = .LocationY
+         TextBox9.Text = .LocationX
+         TextBox8.Text = .LocationY
          PlotFormFactory.DrawSymbolImage(3, Plot.ExtraSymbols.Group(EXpos), GetSplitButton22().Image)
       End With
    End Sub
@@ -386,9 +386,9 @@ Partial Public Class DemingRegPlotFrm
       DRPlotd = CType(e.Argument(0), PlotTypes.DRPlotType).Clone
       DRPlotIn = CType(e.Argument(1), PlotTypes.DRPlotInType).Clone
 
-      Dim Worker As BackgroundWorker = GetBackgroundWorker1()
+      Dim Worker As BackgroundWorker = BackgroundWorker1
       PlotTypes.DrawPlot(DRPlotIn, DRPlotd, Worker)
-      SetBackgroundWorker2(Worker)
+      BackgroundWorker2 = Worker
    End Sub
 
 
@@ -400,9 +400,9 @@ Partial Public Class DemingRegPlotFrm
             ' The preview is not reloaded while the form is minimized or while events are off. The
             ' count of finished draws still goes up.
             If Me.WindowState <> FormWindowState.Minimized Then
-               Dim Pic As PictureBox = GetPictureBox1()
+               Dim Pic As PictureBox = PictureBox1
                ChartHelpers.LoadImageFile(_plotInput.SPL.MetaFileName, Pic)
-               SetPictureBox2(CType(Pic, RenlevoControls.PictureBoxNC))
+               PictureBox2 = CType(Pic, RenlevoControls.PictureBoxNC)
             End If
          End If
          ' Counts only draws that were not cancelled.

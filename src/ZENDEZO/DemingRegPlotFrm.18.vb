@@ -77,9 +77,9 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 
 
         If _axis0MinorActive = 0 Then
-            GetButton153.Enabled = False
+            Button153.Enabled = False
         Else
-            GetButton153.Enabled = True
+            Button153.Enabled = True
 
         End If
 

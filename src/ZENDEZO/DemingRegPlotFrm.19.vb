@@ -6,31 +6,31 @@ Partial Public Class DemingRegPlotFrm
 	Private Sub InitializeLegendRadios()
 		'Legend Position Radio Events
 		If Not _eventsEnabled Then
-			AddHandler GetRadioButton13().CheckedChanged, AddressOf OnLegendPositionChanged
-			AddHandler GetRadioButton12().CheckedChanged, AddressOf OnLegendPositionChanged
-			AddHandler GetRadioButton11().CheckedChanged, AddressOf OnLegendPositionChanged
-			AddHandler GetRadioButton4().CheckedChanged, AddressOf OnLegendPositionChanged
-			AddHandler GetRadioButton1().CheckedChanged, AddressOf OnLegendPositionChanged
-			AddHandler GetRadioButton21().CheckedChanged, AddressOf OnLegendPositionChanged
-			AddHandler GetRadioButton20().CheckedChanged, AddressOf OnLegendPositionChanged
-			AddHandler GetRadioButton7().CheckedChanged, AddressOf OnLegendPositionChanged
-			AddHandler GetRadioButton3().CheckedChanged, AddressOf OnLegendPositionChanged
-			AddHandler GetRadioButton19().CheckedChanged, AddressOf OnLegendPositionChanged
-			AddHandler GetRadioButton18().CheckedChanged, AddressOf OnLegendPositionChanged
-			AddHandler GetRadioButton17().CheckedChanged, AddressOf OnLegendPositionChanged
-			AddHandler GetRadioButton6().CheckedChanged, AddressOf OnLegendPositionChanged
-			AddHandler GetRadioButton2().CheckedChanged, AddressOf OnLegendPositionChanged
-			AddHandler GetRadioButton16().CheckedChanged, AddressOf OnLegendPositionChanged
-			AddHandler GetRadioButton15().CheckedChanged, AddressOf OnLegendPositionChanged
-			AddHandler GetRadioButton14().CheckedChanged, AddressOf OnLegendPositionChanged
-			AddHandler GetRadioButton5().CheckedChanged, AddressOf OnLegendPositionChanged
-			AddHandler GetRadioButton10().CheckedChanged, AddressOf OnLegendPositionChanged
-			AddHandler GetRadioButton9().CheckedChanged, AddressOf OnLegendPositionChanged
-			AddHandler GetRadioButton8().CheckedChanged, AddressOf OnLegendPositionChanged
-			AddHandler ReadRadioButton47().CheckedChanged, AddressOf OnLegendPositionChanged
-			AddHandler ReadRadioButton46().CheckedChanged, AddressOf OnLegendPositionChanged
-			AddHandler ReadRadioButton45().CheckedChanged, AddressOf OnLegendPositionChanged
-			AddHandler ReadRadioButton44().CheckedChanged, AddressOf OnLegendPositionChanged
+			AddHandler RadioButton13.CheckedChanged, AddressOf OnLegendPositionChanged
+			AddHandler RadioButton12.CheckedChanged, AddressOf OnLegendPositionChanged
+			AddHandler RadioButton11.CheckedChanged, AddressOf OnLegendPositionChanged
+			AddHandler RadioButton4.CheckedChanged, AddressOf OnLegendPositionChanged
+			AddHandler RadioButton1.CheckedChanged, AddressOf OnLegendPositionChanged
+			AddHandler RadioButton21.CheckedChanged, AddressOf OnLegendPositionChanged
+			AddHandler RadioButton20.CheckedChanged, AddressOf OnLegendPositionChanged
+			AddHandler RadioButton7.CheckedChanged, AddressOf OnLegendPositionChanged
+			AddHandler RadioButton3.CheckedChanged, AddressOf OnLegendPositionChanged
+			AddHandler RadioButton19.CheckedChanged, AddressOf OnLegendPositionChanged
+			AddHandler RadioButton18.CheckedChanged, AddressOf OnLegendPositionChanged
+			AddHandler RadioButton17.CheckedChanged, AddressOf OnLegendPositionChanged
+			AddHandler RadioButton6.CheckedChanged, AddressOf OnLegendPositionChanged
+			AddHandler RadioButton2.CheckedChanged, AddressOf OnLegendPositionChanged
+			AddHandler RadioButton16.CheckedChanged, AddressOf OnLegendPositionChanged
+			AddHandler RadioButton15.CheckedChanged, AddressOf OnLegendPositionChanged
+			AddHandler RadioButton14.CheckedChanged, AddressOf OnLegendPositionChanged
+			AddHandler RadioButton5.CheckedChanged, AddressOf OnLegendPositionChanged
+			AddHandler RadioButton10.CheckedChanged, AddressOf OnLegendPositionChanged
+			AddHandler RadioButton9.CheckedChanged, AddressOf OnLegendPositionChanged
+			AddHandler RadioButton8.CheckedChanged, AddressOf OnLegendPositionChanged
+			AddHandler RadioButton47.CheckedChanged, AddressOf OnLegendPositionChanged
+			AddHandler RadioButton46.CheckedChanged, AddressOf OnLegendPositionChanged
+			AddHandler RadioButton45.CheckedChanged, AddressOf OnLegendPositionChanged
+			AddHandler RadioButton44.CheckedChanged, AddressOf OnLegendPositionChanged
 		End If
 		'Set Legend Position Radio Button
 		Select Case Plot.Legend.Inside
@@ -39,36 +39,36 @@ Partial Public Class DemingRegPlotFrm
 			' selection unchanged.
 			Case 0
 				Select Case Plot.Legend.Position
-					Case 0 : GetRadioButton13().Checked = True
-					Case 1 : GetRadioButton12().Checked = True
-					Case 2 : GetRadioButton11().Checked = True
-					Case 3 : GetRadioButton10().Checked = True
-					Case 4 : GetRadioButton9().Checked = True
-					Case 5 : GetRadioButton8().Checked = True
-					Case 6 : GetRadioButton4().Checked = True
-					Case 7 : GetRadioButton3().Checked = True
-					Case 8 : GetRadioButton2().Checked = True
-					Case 9 : GetRadioButton7().Checked = True
-					Case 10 : GetRadioButton6().Checked = True
-					Case 11 : GetRadioButton5().Checked = True
-					Case 13 : ReadRadioButton47().Checked = True
-					Case 14 : ReadRadioButton46().Checked = True
-					Case 15 : ReadRadioButton45().Checked = True
-					Case 16 : ReadRadioButton44().Checked = True
+					Case 0 : RadioButton13.Checked = True
+					Case 1 : RadioButton12.Checked = True
+					Case 2 : RadioButton11.Checked = True
+					Case 3 : RadioButton10.Checked = True
+					Case 4 : RadioButton9.Checked = True
+					Case 5 : RadioButton8.Checked = True
+					Case 6 : RadioButton4.Checked = True
+					Case 7 : RadioButton3.Checked = True
+					Case 8 : RadioButton2.Checked = True
+					Case 9 : RadioButton7.Checked = True
+					Case 10 : RadioButton6.Checked = True
+					Case 11 : RadioButton5.Checked = True
+					Case 13 : RadioButton47.Checked = True
+					Case 14 : RadioButton46.Checked = True
+					Case 15 : RadioButton45.Checked = True
+					Case 16 : RadioButton44.Checked = True
 					' Outside position 12 selects no button.
 					Case 12
 				End Select
 			Case 1
 				Select Case Plot.Legend.Position
-					Case 0 : GetRadioButton1().Checked = True
-					Case 1 : GetRadioButton21().Checked = True
-					Case 2 : GetRadioButton20().Checked = True
-					Case 3 : GetRadioButton16().Checked = True
-					Case 4 : GetRadioButton15().Checked = True
-					Case 5 : GetRadioButton14().Checked = True
-					Case 7 : GetRadioButton19().Checked = True
-					Case 12 : GetRadioButton18().Checked = True
-					Case 10 : GetRadioButton17().Checked = True
+					Case 0 : RadioButton1.Checked = True
+					Case 1 : RadioButton21.Checked = True
+					Case 2 : RadioButton20.Checked = True
+					Case 3 : RadioButton16.Checked = True
+					Case 4 : RadioButton15.Checked = True
+					Case 5 : RadioButton14.Checked = True
+					Case 7 : RadioButton19.Checked = True
+					Case 12 : RadioButton18.Checked = True
+					Case 10 : RadioButton17.Checked = True
 				End Select
 		End Select
 	End Sub
@@ -128,27 +128,27 @@ Partial Public Class DemingRegPlotFrm
 				Select Case Plot.Axis(2).Scale
 					Case 1
 						Panel6().Enabled = False
-						GetExportButton().Enabled = True
-						GetPrintButton().Enabled = True
+						ExportButton.Enabled = True
+						PrintButton.Enabled = True
 					Case 2
 						Panel6().Enabled = True
-						GetExportButton().Enabled = False
-						GetPrintButton().Enabled = False
+						ExportButton.Enabled = False
+						PrintButton.Enabled = False
 				End Select
 			Case 1 'X-Axis Scale
 				' Both X axes always get the same scale.
-				Plot.Axis(0).Scale = GetComboBox05().SelectedIndex + 1
-				Plot.Axis(1).Scale = GetComboBox05().SelectedIndex + 1
+				Plot.Axis(0).Scale = ComboBox05.SelectedIndex + 1
+				Plot.Axis(1).Scale = ComboBox05.SelectedIndex + 1
 				'Reset Fields (since it is a combo box)
 				Select Case Plot.Axis(1).Scale
 					Case 1
-						GetPanel062().Enabled = False
-						GetClearButton().Enabled = True
-						GetResetButton().Enabled = True
+						Panel062.Enabled = False
+						ClearButton.Enabled = True
+						ResetButton.Enabled = True
 					Case 2
-						GetPanel062().Enabled = True
-						GetClearButton().Enabled = False
-						GetResetButton().Enabled = False
+						Panel062.Enabled = True
+						ClearButton.Enabled = False
+						ResetButton.Enabled = False
 				End Select
 		End Select
 		' This runs for every Index, even one that changed nothing.
@@ -222,7 +222,7 @@ Partial Public Class DemingRegPlotFrm
 			FillLabels(51) = StringTable.ReadString(161574)
 			FillLabels(52) = StringTable.ReadString(156566)
 		End If
-		GetListBox32().Items.Clear()
+		ListBox32.Items.Clear()
 		'Update the Plot Result Indexing
 		Dim ArrayVal As Integer
 		' Plot data saved with fewer layers is grown here. Each new slot gets its own index, so
@@ -239,15 +239,15 @@ Partial Public Class DemingRegPlotFrm
 		For ArrayVal = 0 To Plot.NumPaintListBoxOrder
 			' The list shows layers in the stored order, so every PaintListBoxOrder value must lie
 			' in 0 to 52.
-			GetListBox32().Items.Add(FillLabels(Plot.PaintListBoxOrder(ArrayVal)))
+			ListBox32.Items.Add(FillLabels(Plot.PaintListBoxOrder(ArrayVal)))
 		Next ArrayVal
 		' CurIndex must be -1 to 52, or setting SelectedIndex throws.
-		GetListBox32().SelectedIndex = CurIndex
+		ListBox32.SelectedIndex = CurIndex
 	End Sub
 
 	Private Sub FillLegendEntryList(ByVal CurIndex As Integer)
 		Dim ArrayVal As Integer
-		GetListBox25().Items.Clear()
+		ListBox25.Items.Clear()
 		' Only labels 0 to 3 are set, so EntryOrder values must lie in 0 to 3.
 		Dim FillLabels(Plot.Legend.NumEntryOrder) As String
 		'Entry Items
@@ -256,29 +256,29 @@ Partial Public Class DemingRegPlotFrm
 		FillLabels(2) = StringTable.ReadString(26792)
 		FillLabels(3) = StringTable.ReadString(26815)
 		For ArrayVal = 0 To Plot.Legend.NumEntryOrder
-			GetListBox25().Items.Add(FillLabels(Plot.Legend.EntryOrder(ArrayVal)))
+			ListBox25.Items.Add(FillLabels(Plot.Legend.EntryOrder(ArrayVal)))
 		Next ArrayVal
-		GetListBox25().SelectedIndex = CurIndex
+		ListBox25.SelectedIndex = CurIndex
 	End Sub
 
 	Private Sub FillBorderHortList(ByVal CurIndex As Integer)
 		Dim ArrayVal As Integer
-		GetListBox02().Items.Clear()
+		ListBox02.Items.Clear()
 		' There are always four border items. BorderOrderHort values must be valid indexes into
 		' _labelTextsC.
 		For ArrayVal = 0 To 3
-			GetListBox02().Items.Add(_labelTextsC(Plot.BorderOrderHort(ArrayVal)))
+			ListBox02.Items.Add(_labelTextsC(Plot.BorderOrderHort(ArrayVal)))
 		Next ArrayVal
-		GetListBox02().SelectedIndex = CurIndex
+		ListBox02.SelectedIndex = CurIndex
 	End Sub
 	Private Sub FillBorderVertList(ByVal CurIndex As Integer)
 		Dim ArrayVal As Integer
-		GetListBox01().Items.Clear()
+		ListBox01.Items.Clear()
 		' The vertical list follows the same four-item rule, using BorderOrderVert.
 		For ArrayVal = 0 To 3
-			GetListBox01().Items.Add(_labelTextsC(Plot.BorderOrderVert(ArrayVal)))
+			ListBox01.Items.Add(_labelTextsC(Plot.BorderOrderVert(ArrayVal)))
 		Next ArrayVal
-		GetListBox01().SelectedIndex = CurIndex
+		ListBox01.SelectedIndex = CurIndex
 	End Sub
 End Class
 End Namespace

@@ -239,7 +239,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                 _exRangeChanged = 0
             End If
             _valueV = 0
-            Dim worker As BackgroundWorker = GetBackgroundWorker1()
+            Dim worker As BackgroundWorker = BackgroundWorker1
             ' In VB, args(1) holds two elements: the plot and its input.
             Dim args(1) As Object
             args(0) = Plot

@@ -133,7 +133,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                                     ' within one subtitle line of this button's top. If no button
                                     ' sits that close, the key is still consumed and the selection
                                     ' stays where it is.
-                                    If CtrlP.Bottom <= _orangeButtonSpare.Top And CtrlP.Bottom >= _orangeButtonSpare.Top - GetSubtitleLine().Height Then
+                                    If CtrlP.Bottom <= _orangeButtonSpare.Top And CtrlP.Bottom >= _orangeButtonSpare.Top - SubtitleLine.Height Then
                                         SelectButton(CtrlP, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
                                         Dim BooRes As Boolean = CtrlP.Focus
                                         Exit For
@@ -146,7 +146,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                         For Each CtrlP In NcPanel.Controls
                             If CtrlP IsNot _orangeButtonSpare And CtrlP.Visible Then
                                 If TypeOf CtrlP Is ButtonOrange Then
-                                    If CtrlP.Top >= _orangeButtonSpare.Bottom And CtrlP.Top <= _orangeButtonSpare.Bottom + GetSubtitleLine().Height Then
+                                    If CtrlP.Top >= _orangeButtonSpare.Bottom And CtrlP.Top <= _orangeButtonSpare.Bottom + SubtitleLine.Height Then
                                         SelectButton(CtrlP, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
                                         Dim BooRes As Boolean = CtrlP.Focus
                                         Exit For
@@ -180,14 +180,14 @@ Partial Public NotInheritable Class DemingRegPlotFrm
         ChartHelpers.ApplyToggleButtonStyle(IsChecked, Btn)
         ' The styled button is passed back through SetButton43. The cast throws if it is not a
         ' ButtonNC.
-        SetButton43(CType(Btn, ButtonNC))
+        Button43 = CType(Btn, ButtonNC)
     End Sub
 
     Private Sub OnSelectNoClick(sender As Object, e As System.EventArgs)
         Dim IsChecked As Boolean = False
         Dim Btn As Button = GetButton32()
         ChartHelpers.ApplyToggleButtonStyle(IsChecked, Btn)
-        SetButton43(CType(Btn, ButtonNC))
+        Button43 = CType(Btn, ButtonNC)
     End Sub
 
     Private Sub ApplyLayoutOnMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
@@ -195,16 +195,16 @@ Partial Public NotInheritable Class DemingRegPlotFrm
             ' A PlotWidth of 0 is treated as the collapsed state.
             Dim IsCollapsed As Boolean = GlobalSettings.PlotWidth = 0
             Dim Btn As Button = GetButton32()
-            Dim PnlCurved As Panel = GetPanelCurved1()
-            Dim Pnl As Panel = GetPanel174()
-            Dim SplitC As SplitContainer = GetSplitContainer1()
+            Dim PnlCurved As Panel = PanelCurved1
+            Dim Pnl As Panel = Panel174
+            Dim SplitC As SplitContainer = SplitContainer1
             ChartHelpers.TogglePanelCollapse(IsCollapsed, Btn, PnlCurved, Pnl, SplitC)
             ' After toggling, the four controls are passed back through their setters. Each cast
             ' requires the NC control type.
-            SetSplitContainer2(SplitC)
-            SetPanel183(CType(Pnl, PanelNC))
-            SetPanelCurved2(CType(PnlCurved, PanelCurvedNC))
-            SetButton43(CType(Btn, ButtonNC))
+            SplitContainer2 = SplitC
+            Panel183 = CType(Pnl, PanelNC)
+            PanelCurved2 = CType(PnlCurved, PanelCurvedNC)
+            Button43 = CType(Btn, ButtonNC)
         End If
     End Sub
 
@@ -234,17 +234,17 @@ Partial Public NotInheritable Class DemingRegPlotFrm
     End Sub
 
     Private Sub OnPerformButtonClick(ByVal sender As Object, ByVal e As System.EventArgs)
-        GetButton53().PerformClick()
+        Button53.PerformClick()
     End Sub
 
 #Region "Check Boxes"
 
     Private Sub OnPictureCheckChanged(sender As System.Object, e As System.EventArgs)
         If _eventsEnabled Then
-            Dim IsChecked As Boolean = GetCheckBox112().Checked
-            Dim PBox As PictureBox = GetPictureBox1()
+            Dim IsChecked As Boolean = CheckBox112.Checked
+            Dim PBox As PictureBox = PictureBox1
             ChartHelpers.ApplyPictureDisplayMode(IsChecked, PBox, 0)
-            SetPictureBox2(CType(PBox, PictureBoxNC))
+            PictureBox2 = CType(PBox, PictureBoxNC)
         End If
     End Sub
 

@@ -20,98 +20,98 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 				' and GroupIndexes is read from 1, so with no selection (SelectedIndex -1) this
 				' reads GroupIndexes(0).
 				Plot.Legend.TLab(GroupIndexes(GetCheckedListBox01().SelectedIndex + 1)).TxT.Text = GetComboBox44().Text
-			ElseIf CtrlName = GetComboBox01().Name Then
-				Plot.Axis(0).Label.Text = GetComboBox01().Text
+			ElseIf CtrlName = ComboBox01.Name Then
+				Plot.Axis(0).Label.Text = ComboBox01.Text
 			ElseIf CtrlName = GroupComboBox().Name Then
 				Plot.Axis(1).Label.Text = GroupComboBox().Text
-			ElseIf CtrlName = GetComboBox02().Name Then
-				Plot.Axis(2).Label.Text = GetComboBox02().Text
+			ElseIf CtrlName = ComboBox02.Name Then
+				Plot.Axis(2).Label.Text = ComboBox02.Text
 			ElseIf CtrlName = MethodComboBox().Name Then
 				Plot.Axis(3).Label.Text = MethodComboBox().Text
-			ElseIf CtrlName = get_ComboBoxSlot09().Name Then
-				Plot.Labs.Title1(2).Text = get_ComboBoxSlot09().Text
-			ElseIf CtrlName = get_ComboBoxSlot08().Name Then
-				Plot.Labs.Title2(2).Text = get_ComboBoxSlot08().Text
-			ElseIf CtrlName = get_ComboBoxSlot07().Name Then
-				Plot.Labs.Title1(3).Text = get_ComboBoxSlot07().Text
-			ElseIf CtrlName = get_ComboBoxSlot06().Name Then
-				Plot.Labs.Title2(3).Text = get_ComboBoxSlot06().Text
-			ElseIf CtrlName = GetComboBox5().Name Then
-				Plot.Labs.Title1(0).Text = GetComboBox5().Text
-			ElseIf CtrlName = GetComboBox4().Name Then
-				Plot.Labs.Title2(0).Text = GetComboBox4().Text
-			ElseIf CtrlName = GetComboBox3().Name Then
-				Plot.Labs.Title1(1).Text = GetComboBox3().Text
-			ElseIf CtrlName = GetComboBox2().Name Then
-				Plot.Labs.Title2(1).Text = GetComboBox2().Text
-			ElseIf CtrlName = get_ComboBoxSlot05().Name Then
-				Plot.Legend.Label.Text = get_ComboBoxSlot05().Text
-			ElseIf CtrlName = GetComboBox012().Name Then
-				Plot.Legend.Label2.Text = GetComboBox012().Text
-			ElseIf CtrlName = GetComboBox40().Name Then
+			ElseIf CtrlName = ComboBoxSlot09.Name Then
+				Plot.Labs.Title1(2).Text = ComboBoxSlot09.Text
+			ElseIf CtrlName = ComboBoxSlot08.Name Then
+				Plot.Labs.Title2(2).Text = ComboBoxSlot08.Text
+			ElseIf CtrlName = ComboBoxSlot07.Name Then
+				Plot.Labs.Title1(3).Text = ComboBoxSlot07.Text
+			ElseIf CtrlName = ComboBoxSlot06.Name Then
+				Plot.Labs.Title2(3).Text = ComboBoxSlot06.Text
+			ElseIf CtrlName = ComboBox5.Name Then
+				Plot.Labs.Title1(0).Text = ComboBox5.Text
+			ElseIf CtrlName = ComboBox4.Name Then
+				Plot.Labs.Title2(0).Text = ComboBox4.Text
+			ElseIf CtrlName = ComboBox3.Name Then
+				Plot.Labs.Title1(1).Text = ComboBox3.Text
+			ElseIf CtrlName = ComboBox2.Name Then
+				Plot.Labs.Title2(1).Text = ComboBox2.Text
+			ElseIf CtrlName = ComboBoxSlot05.Name Then
+				Plot.Legend.Label.Text = ComboBoxSlot05.Text
+			ElseIf CtrlName = ComboBox012.Name Then
+				Plot.Legend.Label2.Text = ComboBox012.Text
+			ElseIf CtrlName = ComboBox40.Name Then
 				' Axes 0 and 1 share their reference values, so each edit to axis 0 is copied to
 				' axis 1.
-				Plot.Axis(0).Ref.MaxHold = GetComboBox40().Text
+				Plot.Axis(0).Ref.MaxHold = ComboBox40.Text
 				Plot.Axis(1).Ref.MaxHold = Plot.Axis(0).Ref.MaxHold
-			ElseIf CtrlName = GetComboBox41().Name Then
-				Plot.Axis(0).Ref.MinHold = GetComboBox41().Text
+			ElseIf CtrlName = ComboBox41.Name Then
+				Plot.Axis(0).Ref.MinHold = ComboBox41.Text
 				Plot.Axis(1).Ref.MinHold = Plot.Axis(0).Ref.MinHold
-			ElseIf CtrlName = GetComboBox38().Name Then
+			ElseIf CtrlName = ComboBox38.Name Then
 				' Axes 3 and 2 are paired the same way, with axis 3 as the source.
-				Plot.Axis(3).Ref.MaxHold = GetComboBox38().Text
+				Plot.Axis(3).Ref.MaxHold = ComboBox38.Text
 				Plot.Axis(2).Ref.MaxHold = Plot.Axis(3).Ref.MaxHold
-			ElseIf CtrlName = GetComboBox39().Name Then
-				Plot.Axis(3).Ref.MinHold = GetComboBox39().Text
+			ElseIf CtrlName = ComboBox39.Name Then
+				Plot.Axis(3).Ref.MinHold = ComboBox39.Text
 				Plot.Axis(2).Ref.MinHold = Plot.Axis(3).Ref.MinHold
-			ElseIf CtrlName = GetComboBox442().Name Then
-				Plot.Axis(0).Ref.MaxLineStr = GetComboBox442().Text
+			ElseIf CtrlName = ComboBox442.Name Then
+				Plot.Axis(0).Ref.MaxLineStr = ComboBox442.Text
 				Plot.Axis(1).Ref.MaxLineStr = Plot.Axis(0).Ref.MaxLineStr
-			ElseIf CtrlName = GetComboBox45().Name Then
-				Plot.Axis(0).Ref.MinLineStr = GetComboBox45().Text
+			ElseIf CtrlName = ComboBox45.Name Then
+				Plot.Axis(0).Ref.MinLineStr = ComboBox45.Text
 				Plot.Axis(1).Ref.MinLineStr = Plot.Axis(0).Ref.MinLineStr
-			ElseIf CtrlName = GetComboBox42().Name Then
-				Plot.Axis(3).Ref.MaxLineStr = GetComboBox42().Text
+			ElseIf CtrlName = ComboBox42.Name Then
+				Plot.Axis(3).Ref.MaxLineStr = ComboBox42.Text
 				Plot.Axis(2).Ref.MaxLineStr = Plot.Axis(3).Ref.MaxLineStr
-			ElseIf CtrlName = GetComboBox43().Name Then
-				Plot.Axis(3).Ref.MinLineStr = GetComboBox43().Text
+			ElseIf CtrlName = ComboBox43.Name Then
+				Plot.Axis(3).Ref.MinLineStr = ComboBox43.Text
 				Plot.Axis(2).Ref.MinLineStr = Plot.Axis(3).Ref.MinLineStr
-			ElseIf CtrlName = GetComboBox49().Name Then
-				Plot.Axis(3).CrossesAxis = GetComboBox49().Text
-			ElseIf CtrlName = GetComboBox48().Name Then
-				Plot.Axis(2).CrossesAxis = GetComboBox48().Text
-			ElseIf CtrlName = GetComboBox46().Name Then
-				Plot.Axis(0).CrossesAxis = GetComboBox46().Text
-			ElseIf CtrlName = GetComboBox47().Name Then
-				Plot.Axis(1).CrossesAxis = GetComboBox47().Text
-			ElseIf CtrlName = GetComboBox33().Name Then
+			ElseIf CtrlName = ComboBox49.Name Then
+				Plot.Axis(3).CrossesAxis = ComboBox49.Text
+			ElseIf CtrlName = ComboBox48.Name Then
+				Plot.Axis(2).CrossesAxis = ComboBox48.Text
+			ElseIf CtrlName = ComboBox46.Name Then
+				Plot.Axis(0).CrossesAxis = ComboBox46.Text
+			ElseIf CtrlName = ComboBox47.Name Then
+				Plot.Axis(1).CrossesAxis = ComboBox47.Text
+			ElseIf CtrlName = ComboBox33.Name Then
 				' A flag of 1 records that the user has edited an exclusion bound.
 				_exRangeChanged = 1
-				Plot.DataLimits.XMin = GetComboBox33().Text
-			ElseIf CtrlName = GetComboBox12().Name Then
+				Plot.DataLimits.XMin = ComboBox33.Text
+			ElseIf CtrlName = ComboBox12.Name Then
 				_exRangeChanged = 1
-				Plot.DataLimits.XMax = GetComboBox12().Text
-			ElseIf CtrlName = GetComboBox7().Name Then
+				Plot.DataLimits.XMax = ComboBox12.Text
+			ElseIf CtrlName = ComboBox7.Name Then
 				_exRangeChanged = 1
-				Plot.DataLimits.YMin = GetComboBox7().Text
-			ElseIf CtrlName = GetComboBox54().Name Then
+				Plot.DataLimits.YMin = ComboBox7.Text
+			ElseIf CtrlName = ComboBox54.Name Then
 				_exRangeChanged = 1
-				Plot.DataLimits.YMax = GetComboBox54().Text
-			ElseIf CtrlName = GetComboBox53().Name Then
-				Plot.GridLine1(0).Txt = GetComboBox53().Text
+				Plot.DataLimits.YMax = ComboBox54.Text
+			ElseIf CtrlName = ComboBox53.Name Then
+				Plot.GridLine1(0).Txt = ComboBox53.Text
 				' BuildExtraLines always gets all four grid-line entries, not just the edited one.
 				' ReOrderAddLine runs only after that rebuild.
 				BuildExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), Plot.GridLine2(0), Plot.GridLine1(1), Plot.GridLine2(1))
 				ReOrderAddLine()
-			ElseIf CtrlName = GetComboBox50().Name Then
-				Plot.GridLine2(0).Txt = GetComboBox50().Text
+			ElseIf CtrlName = ComboBox50.Name Then
+				Plot.GridLine2(0).Txt = ComboBox50.Text
 				BuildExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), Plot.GridLine2(0), Plot.GridLine1(1), Plot.GridLine2(1))
 				ReOrderAddLine()
-			ElseIf CtrlName = GetComboBox52().Name Then
-				Plot.GridLine1(1).Txt = GetComboBox52().Text
+			ElseIf CtrlName = ComboBox52.Name Then
+				Plot.GridLine1(1).Txt = ComboBox52.Text
 				BuildExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), Plot.GridLine2(0), Plot.GridLine1(1), Plot.GridLine2(1))
 				ReOrderAddLine()
-			ElseIf CtrlName = GetComboBox51().Name Then
-				Plot.GridLine2(1).Txt = GetComboBox51().Text
+			ElseIf CtrlName = ComboBox51.Name Then
+				Plot.GridLine2(1).Txt = ComboBox51.Text
 				BuildExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), Plot.GridLine2(0), Plot.GridLine1(1), Plot.GridLine2(1))
 				ReOrderAddLine()
 			End If
