@@ -20,45 +20,45 @@ Partial Public NotInheritable Class DblDendroFrm
         If Not _isInitialized Then Exit Sub
         With CType(eventSender, ComboBox)
             Select Case .Name
-                Case GetComboBox05.Name
-                    _dendroStructure.Axis(1).Label.Text = GetComboBox05.Text
-                Case GetComboBox06.Name
-                    _dendroStructure.Axis(0).Label.Text = GetComboBox06.Text
-                Case GetComboBoxNC2.Name
-                    _dendroStructure.Axis(3).Label.Text = GetComboBoxNC2.Text
-                Case GetComboBoxNC1.Name
-                    _dendroStructure.Axis(2).Label.Text = GetComboBoxNC1.Text
+                Case ComboBox05.Name
+                    _dendroStructure.Axis(1).Label.Text = ComboBox05.Text
+                Case ComboBox06.Name
+                    _dendroStructure.Axis(0).Label.Text = ComboBox06.Text
+                Case ComboBoxNC2.Name
+                    _dendroStructure.Axis(3).Label.Text = ComboBoxNC2.Text
+                Case ComboBoxNC1.Name
+                    _dendroStructure.Axis(2).Label.Text = ComboBoxNC1.Text
                 Case GetComboBox25.Name
                     _dendroStructure.Labs.Title1(2).Text = GetComboBox25.Text
-                Case GetComboBox22.Name
-                    _dendroStructure.Labs.Title2(2).Text = GetComboBox22.Text
-                Case GetComboBox21.Name
-                    _dendroStructure.Labs.Title1(3).Text = GetComboBox21.Text
-                Case GetComboBox19.Name
-                    _dendroStructure.Labs.Title2(3).Text = GetComboBox19.Text
-                Case GetComboBoxNc4.Name
-                    _dendroStructure.Labs.Title1(0).Text = GetComboBoxNc4.Text
-                Case GetComboBoxNc3.Name
-                    _dendroStructure.Labs.Title2(0).Text = GetComboBoxNc3.Text
-                Case GetComboBoxNc2.Name
-                    _dendroStructure.Labs.Title1(1).Text = GetComboBoxNc2.Text
-                Case GetComboBoxNc1.Name
-                    _dendroStructure.Labs.Title2(1).Text = GetComboBoxNc1.Text
-                Case GetComboBox12.Name
-                    _dendroStructure.Legend.Label.Text = GetComboBox12.Text
-                Case GetComboBox052.Name
-                    _dendroStructure.Legend.Label2.Text = GetComboBox052.Text
-                Case GetSortCombo.Name
+                Case ComboBox22.Name
+                    _dendroStructure.Labs.Title2(2).Text = ComboBox22.Text
+                Case ComboBox21.Name
+                    _dendroStructure.Labs.Title1(3).Text = ComboBox21.Text
+                Case ComboBox19.Name
+                    _dendroStructure.Labs.Title2(3).Text = ComboBox19.Text
+                Case ComboBoxNC4.Name
+                    _dendroStructure.Labs.Title1(0).Text = ComboBoxNC4.Text
+                Case ComboBoxNc3.Name
+                    _dendroStructure.Labs.Title2(0).Text = ComboBoxNc3.Text
+                Case ComboBoxNC2.Name
+                    _dendroStructure.Labs.Title1(1).Text = ComboBoxNC2.Text
+                Case ComboBoxNC1.Name
+                    _dendroStructure.Labs.Title2(1).Text = ComboBoxNC1.Text
+                Case ComboBox12.Name
+                    _dendroStructure.Legend.Label.Text = ComboBox12.Text
+                Case ComboBox052.Name
+                    _dendroStructure.Legend.Label2.Text = ComboBox052.Text
+                Case SortCombo.Name
                     ' Axes 0 and 1 share one reference-line setting, and axes 3 and 2 share
                     ' another. The control writes one axis and the other is copied from it, so
                     ' both always hold the same value.
-                    _dendroStructure.Axis(0).Ref.MaxHold = GetSortCombo.Text
+                    _dendroStructure.Axis(0).Ref.MaxHold = SortCombo.Text
                     _dendroStructure.Axis(1).Ref.MaxHold = _dendroStructure.Axis(0).Ref.MaxHold
                 Case ComboBox3.Name
                     _dendroStructure.Axis(0).Ref.MinHold = ComboBox3.Text
                     _dendroStructure.Axis(1).Ref.MinHold = _dendroStructure.Axis(0).Ref.MinHold
-                Case GetFilterCombo.Name
-                    _dendroStructure.Axis(3).Ref.MaxHold = GetFilterCombo.Text
+                Case FilterCombo.Name
+                    _dendroStructure.Axis(3).Ref.MaxHold = FilterCombo.Text
                     _dendroStructure.Axis(2).Ref.MaxHold = _dendroStructure.Axis(3).Ref.MaxHold
                 Case ComboBox2.Name
                     _dendroStructure.Axis(3).Ref.MinHold = ComboBox2.Text
@@ -83,27 +83,27 @@ Partial Public NotInheritable Class DblDendroFrm
                     _dendroStructure.Axis(0).CrossesAxis = ComboBox9.Text
                 Case ComboBox7.Name
                     _dendroStructure.Axis(1).CrossesAxis = ComboBox7.Text
-                Case GetComboBox08.Name
-                    _dendroStructure.GridLine1(0).Txt = GetComboBox08.Text
+                Case ComboBox08.Name
+                    _dendroStructure.GridLine1(0).Txt = ComboBox08.Text
                     ' The extra lines are rebuilt from all four grid-line entries, not just the
                     ' one edited. The legend labels are rebuilt afterwards because they are read
                     ' from the rebuilt lines.
                     PlotFormFactory.BuildExtraLines(_dendroStructure.NumExtraLines, _dendroStructure.ExtraLines, _dendroStructure.ExtraLineAddEnds, _dendroStructure.GridLine1(0), _dendroStructure.GridLine2(0), _dendroStructure.GridLine1(1), _dendroStructure.GridLine2(1))
                     RebuildLegendLabels()
-                Case GetComboBox07.Name
-                    _dendroStructure.GridLine2(0).Txt = GetComboBox07.Text
+                Case ComboBox07.Name
+                    _dendroStructure.GridLine2(0).Txt = ComboBox07.Text
                     PlotFormFactory.BuildExtraLines(_dendroStructure.NumExtraLines, _dendroStructure.ExtraLines, _dendroStructure.ExtraLineAddEnds, _dendroStructure.GridLine1(0), _dendroStructure.GridLine2(0), _dendroStructure.GridLine1(1), _dendroStructure.GridLine2(1))
                     RebuildLegendLabels()
                 Case ComboBox1.Name
                     _dendroStructure.GridLine1(1).Txt = ComboBox1.Text
                     PlotFormFactory.BuildExtraLines(_dendroStructure.NumExtraLines, _dendroStructure.ExtraLines, _dendroStructure.ExtraLineAddEnds, _dendroStructure.GridLine1(0), _dendroStructure.GridLine2(0), _dendroStructure.GridLine1(1), _dendroStructure.GridLine2(1))
                     RebuildLegendLabels()
-                Case GetComboBox09.Name
-                    _dendroStructure.GridLine2(1).Txt = GetComboBox09.Text
+                Case ComboBox09.Name
+                    _dendroStructure.GridLine2(1).Txt = ComboBox09.Text
                     PlotFormFactory.BuildExtraLines(_dendroStructure.NumExtraLines, _dendroStructure.ExtraLines, _dendroStructure.ExtraLineAddEnds, _dendroStructure.GridLine1(0), _dendroStructure.GridLine2(0), _dendroStructure.GridLine1(1), _dendroStructure.GridLine2(1))
                     RebuildLegendLabels()
-                Case GetComboBox03.Name
-                    _dendroStructure.GL.Title.Text = GetComboBox03.Text
+                Case ComboBox03.Name
+                    _dendroStructure.GL.Title.Text = ComboBox03.Text
             End Select
             ' A redraw starts even when the sender matches no case above.
             StartBackgroundWork()

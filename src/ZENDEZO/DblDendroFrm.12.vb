@@ -26,15 +26,15 @@ Partial Public NotInheritable Class DblDendroFrm
             Select Case DirectCast(d, TextBox).Name
 
 
-                Case GetLineX1TextBox().Name
+                Case LineX1TextBox.Name
                     ' Structure collections are 1-based, so list row 0 maps to Line(1).
-                    _dendroStructure.Line(GetCheckedListBox23().SelectedIndex + 1).X1 = GetLineX1TextBox().Text
-                Case GetLineX2TextBox().Name
-                    _dendroStructure.Line(GetCheckedListBox23().SelectedIndex + 1).X2 = GetLineX2TextBox().Text
-                Case GetLineY1TextBox().Name
-                    _dendroStructure.Line(GetCheckedListBox23().SelectedIndex + 1).Y1 = GetLineY1TextBox().Text
-                Case GetLineY2TextBox().Name
-                    _dendroStructure.Line(GetCheckedListBox23().SelectedIndex + 1).Y2 = GetLineY2TextBox().Text
+                    _dendroStructure.Line(GetCheckedListBox23().SelectedIndex + 1).X1 = LineX1TextBox.Text
+                Case LineX2TextBox.Name
+                    _dendroStructure.Line(GetCheckedListBox23().SelectedIndex + 1).X2 = LineX2TextBox.Text
+                Case LineY1TextBox.Name
+                    _dendroStructure.Line(GetCheckedListBox23().SelectedIndex + 1).Y1 = LineY1TextBox.Text
+                Case LineY2TextBox.Name
+                    _dendroStructure.Line(GetCheckedListBox23().SelectedIndex + 1).Y2 = LineY2TextBox.Text
 
                 Case GetTextBox18().Name
                     _dendroStructure.Labs.Comments(GetCheckedListBox25().SelectedIndex + 1).Text = GetTextBox18().Text
@@ -83,20 +83,20 @@ Partial Public NotInheritable Class DblDendroFrm
                 Case GetTextBox40().Name
                     _dendroStructure.Legend.SLab(_rowClusterIds(GetCheckedListBox19().SelectedIndex + 1)).Title.Text = GetTextBox40().Text
 
-                Case get_TextBoxNc42().Name
-                    _dendroStructure.GL.LabelNumberMin = get_TextBoxNc42().Text
+                Case TextBoxNc42.Name
+                    _dendroStructure.GL.LabelNumberMin = TextBoxNc42.Text
 
-                Case get_TextBoxNc40().Name
-                    _dendroStructure.GL.LabelNumberMax = get_TextBoxNc40().Text
+                Case TextBoxNc40.Name
+                    _dendroStructure.GL.LabelNumberMax = TextBoxNc40.Text
 
-                Case get_TextBoxNc45().Name
-                    _dendroStructure.GL.LabelList = get_TextBoxNc45().Text
+                Case TextBoxNc45.Name
+                    _dendroStructure.GL.LabelList = TextBoxNc45.Text
 
-                Case GetTextBox02().Name
-                    _dendroStructure.GradientRangeCustomMin = GetTextBox02().Text
+                Case TextBox02.Name
+                    _dendroStructure.GradientRangeCustomMin = TextBox02.Text
 
-                Case GetTextBox01().Name
-                    _dendroStructure.GradientRangeCustomMax = GetTextBox01().Text
+                Case TextBox01.Name
+                    _dendroStructure.GradientRangeCustomMax = TextBox01.Text
                 Case Else
 
 

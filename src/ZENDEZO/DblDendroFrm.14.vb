@@ -49,16 +49,16 @@ Partial Public NotInheritable Class DblDendroFrm
 				Case ubaFLegInRB.Name
 					_dendroStructure.Legend.Inside = 0
 					_dendroStructure.Legend.Position = 11
-				Case GetRadioButton4().Name
+				Case RadioButton4.Name
 					_dendroStructure.Legend.Inside = 0
 					_dendroStructure.Legend.Position = 13
-				Case GetRadioButton3().Name
+				Case RadioButton3.Name
 					_dendroStructure.Legend.Inside = 0
 					_dendroStructure.Legend.Position = 14
-				Case GetRadioButton2().Name
+				Case RadioButton2.Name
 					_dendroStructure.Legend.Inside = 0
 					_dendroStructure.Legend.Position = 15
-				Case GetRadioButton1().Name
+				Case RadioButton1.Name
 					_dendroStructure.Legend.Inside = 0
 					_dendroStructure.Legend.Position = 16
 				' Position codes are shared by both sets of buttons. Inside = 1 marks the
@@ -144,14 +144,14 @@ Partial Public NotInheritable Class DblDendroFrm
 		If CType(d, System.Windows.Forms.RadioButton).Checked = True Then
 			
 			Select Case CType(d, System.Windows.Forms.RadioButton).Name
-				Case GetRadioButton10().Name
+				Case RadioButton10.Name
 					' The custom range panel is enabled only for range type 2.
 					GetPanel09().Enabled = False
 					_dendroStructure.GradientRangeType = 0
-				Case GetRadioButton09().Name
+				Case RadioButton09.Name
 					GetPanel09().Enabled = False
 					_dendroStructure.GradientRangeType = 1
-				Case GetRadioButton08().Name
+				Case RadioButton08.Name
 					GetPanel09().Enabled = True
 					_dendroStructure.GradientRangeType = 2
 			End Select
@@ -168,36 +168,36 @@ Partial Public NotInheritable Class DblDendroFrm
 		' Matching is by control Name, so names must be unique. Each list's item order is the
 		' stored code, and a SelectedIndex of -1 is stored as it is.
 		Select Case cmb.Name
-			Case GetComboBox1().Name
-				_dendroStructure.Legend.VLabColorSource = GetComboBox1().SelectedIndex
-			Case GetComboBox3().Name
-				_dendroStructure.Legend.VLabWidthSource = GetComboBox3().SelectedIndex
+			Case ComboBox1.Name
+				_dendroStructure.Legend.VLabColorSource = ComboBox1.SelectedIndex
+			Case ComboBox3.Name
+				_dendroStructure.Legend.VLabWidthSource = ComboBox3.SelectedIndex
 				' Width source 0 disables the width panel. Any other index enables it.
 				If _dendroStructure.Legend.VLabWidthSource = 0 Then
 					GetPanel9().Enabled = False
 				Else
 					GetPanel9().Enabled = True
 				End If
-			Case GetComboBox2().Name
-				_dendroStructure.Legend.SLabColorSource = GetComboBox2().SelectedIndex
-			Case GetSelectorComboBox().Name
-				_dendroStructure.Legend.ActiveOnlyIfMultiGroups = GetSelectorComboBox().SelectedIndex
-			Case GetComboBoxSlot51().Name
-				_dendroStructure.Legend.EntryDirection = GetComboBoxSlot51().SelectedIndex
-			Case GetComboBoxSlot48().Name
-				_dendroStructure.Legend.NumColumns = GetComboBoxSlot48().SelectedIndex
-			Case GetComboBox92().Name
-				_dendroStructure.Legend.GLabColorSource = GetComboBox92().SelectedIndex
-			Case GetComboBoxSlot25().Name
-				_dendroStructure.Legend.GLabUseActualSymSize = GetComboBoxSlot25().SelectedIndex
-			Case GetComboBoxSlot27().Name
-				_dendroStructure.Legend.GLabSymDisplayType = GetComboBoxSlot27().SelectedIndex
-			Case GetComboBoxSlot41().Name
-				_dendroStructure.Legend.SLabUseActualSymSize = GetComboBoxSlot41().SelectedIndex
-			Case GetComboBoxSlot39().Name
-				_dendroStructure.Legend.SLabDisplayAsSquares = GetComboBoxSlot39().SelectedIndex
-			Case GetComboBoxSlot23().Name
-				_dendroStructure.Legend.VertSpacingType = GetComboBoxSlot23().SelectedIndex
+			Case ComboBox2.Name
+				_dendroStructure.Legend.SLabColorSource = ComboBox2.SelectedIndex
+			Case SelectorComboBox.Name
+				_dendroStructure.Legend.ActiveOnlyIfMultiGroups = SelectorComboBox.SelectedIndex
+			Case ComboBoxSlot51.Name
+				_dendroStructure.Legend.EntryDirection = ComboBoxSlot51.SelectedIndex
+			Case ComboBoxSlot48.Name
+				_dendroStructure.Legend.NumColumns = ComboBoxSlot48.SelectedIndex
+			Case ComboBox92.Name
+				_dendroStructure.Legend.GLabColorSource = ComboBox92.SelectedIndex
+			Case ComboBoxSlot25.Name
+				_dendroStructure.Legend.GLabUseActualSymSize = ComboBoxSlot25.SelectedIndex
+			Case ComboBoxSlot27.Name
+				_dendroStructure.Legend.GLabSymDisplayType = ComboBoxSlot27.SelectedIndex
+			Case ComboBoxSlot41.Name
+				_dendroStructure.Legend.SLabUseActualSymSize = ComboBoxSlot41.SelectedIndex
+			Case ComboBoxSlot39.Name
+				_dendroStructure.Legend.SLabDisplayAsSquares = ComboBoxSlot39.SelectedIndex
+			Case ComboBoxSlot23.Name
+				_dendroStructure.Legend.VertSpacingType = ComboBoxSlot23.SelectedIndex
 			Case ComboBox5.Name
 				' Both axes share one log base and log format. Axis(1) always copies Axis(0).
 				_dendroStructure.Axis(0).LogBaseId = ComboBox5.SelectedIndex
@@ -205,8 +205,8 @@ Partial Public NotInheritable Class DblDendroFrm
 			Case ComboBox6.Name
 				_dendroStructure.Axis(0).LogFormat = ComboBox6.SelectedIndex
 				_dendroStructure.Axis(1).LogFormat = _dendroStructure.Axis(0).LogFormat
-			Case GetComboBox04().Name
-				_dendroStructure.GL.Location = GetComboBox04().SelectedIndex
+			Case ComboBox04.Name
+				_dendroStructure.GL.Location = ComboBox04.SelectedIndex
 				
 				' Title orientation only applies to locations 0 and 1. Any other value leaves the
 				' visibility as it was.
@@ -220,8 +220,8 @@ Partial Public NotInheritable Class DblDendroFrm
 				End Select
 			Case GetComboBox02().Name
 				_dendroStructure.GL.TitleOrientation = GetComboBox02().SelectedIndex
-			Case GetComboBox01().Name
-				_dendroStructure.GL.TitleLocation = GetComboBox01().SelectedIndex
+			Case ComboBox01.Name
+				_dendroStructure.GL.TitleLocation = ComboBox01.SelectedIndex
 			Case ComboBoxNc34.Name
 				_dendroStructure.GL.LabelLocation = ComboBoxNc34.SelectedIndex
 				

@@ -52,9 +52,9 @@ Partial Public NotInheritable Class DblDendroFrm
 		' Skipped until initialization ends, so check changes made while the form is filled do not
 		' touch the preview.
 		If _isInitialized Then
-			Dim pictureBox As PictureBox = GetPreviewPictureBox
-			Call ChartHelpers.ApplyPictureDisplayMode(GetOptionCheckBox.Checked, pictureBox, 0)
-			Call SetPreviewPictureBox(CType(pictureBox, PictureBoxNC))
+			Dim pictureBox As PictureBox = PreviewPictureBox
+			Call ChartHelpers.ApplyPictureDisplayMode(OptionCheckBox.Checked, pictureBox, 0)
+			PreviewPictureBox = CType(pictureBox, PictureBoxNC)
 		End If
 	End Sub
 
@@ -364,7 +364,7 @@ Partial Public NotInheritable Class DblDendroFrm
 		Call ImageFactory.WriteSetting(ImageFactory.GridArea.Default2, StringTable.ReadString(47435), StringTable.ReadString(47450), GlobalSettings.PlotHeight, True)
 		_isRedrawing = True
 		If _step = 1 Then
-			GetDataWorker.CancelAsync()
+			DataWorker.CancelAsync()
 		End If
 		If PathHelper.IsEmptyName(DendroInput.SPL.MetaFileName) Then
 			If _step = 0 Then
@@ -381,12 +381,12 @@ Partial Public NotInheritable Class DblDendroFrm
 
 		Dim splitter As SplitContainer
 
-		splitter = get_MainSplitter()
+		splitter = MainSplitter
 		ChartHelpers.SetSplitPanelCollapse(_legendIndex, splitter)
-		set_MainSplitter(splitter)
+		MainSplitter = splitter
 		splitter = GetContentSplitter()
 		ChartHelpers.UpdateSplitFixedPanel(splitter)
-		SetContentSplitter(splitter)
+		ContentSplitter = splitter
 
 	End Sub
 

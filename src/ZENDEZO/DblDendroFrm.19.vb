@@ -232,31 +232,31 @@ Partial Public NotInheritable Class DblDendroFrm
 
     Private Sub SyncLegendRadioButtons()
         If Not _isInitialized Then
-            AddHandler GetOuterPosRadio0().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetOuterPosRadio1().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetOuterPosRadio2().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetOuterPosRadio6().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetInnerPosRadio0().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetInnerPosRadio1().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetInnerPosRadio2().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetOuterPosRadio9().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetOuterPosRadio7().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetInnerPosRadio7().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetInnerPosRadio12().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetInnerPosRadio10().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetOuterPosRadio10().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetOuterPosRadio8().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetInnerPosRadio3().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetInnerPosRadio4().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetInnerPosRadio5().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetOuterPosRadio11().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetOuterPosRadio3().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetOuterPosRadio4().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetOuterPosRadio5().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton4().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton3().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton2().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton1().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler OuterPosRadio0.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler OuterPosRadio1.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler OuterPosRadio2.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler OuterPosRadio6.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler InnerPosRadio0.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler InnerPosRadio1.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler InnerPosRadio2.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler OuterPosRadio9.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler OuterPosRadio7.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler InnerPosRadio7.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler InnerPosRadio12.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler InnerPosRadio10.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler OuterPosRadio10.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler OuterPosRadio8.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler InnerPosRadio3.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler InnerPosRadio4.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler InnerPosRadio5.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler OuterPosRadio11.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler OuterPosRadio3.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler OuterPosRadio4.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler OuterPosRadio5.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton4.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton3.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton2.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton1.CheckedChanged, AddressOf LegendPositionChanged
         End If
 
         ' Inside 0 selects the outer radio set and 1 the inner set; any other value leaves every
@@ -265,62 +265,62 @@ Partial Public NotInheritable Class DblDendroFrm
             Case 0
                 Select Case _dendroStructure.Legend.Position
                     Case 0
-                        GetOuterPosRadio0().Checked = True
+                        OuterPosRadio0.Checked = True
                     Case 1
-                        GetOuterPosRadio1().Checked = True
+                        OuterPosRadio1.Checked = True
                     Case 2
-                        GetOuterPosRadio2().Checked = True
+                        OuterPosRadio2.Checked = True
                     Case 3
-                        GetOuterPosRadio3().Checked = True
+                        OuterPosRadio3.Checked = True
                     Case 4
-                        GetOuterPosRadio4().Checked = True
+                        OuterPosRadio4.Checked = True
                     Case 5
-                        GetOuterPosRadio5().Checked = True
+                        OuterPosRadio5.Checked = True
                     Case 6
-                        GetOuterPosRadio6().Checked = True
+                        OuterPosRadio6.Checked = True
                     Case 7
-                        GetOuterPosRadio7().Checked = True
+                        OuterPosRadio7.Checked = True
                     Case 8
-                        GetOuterPosRadio8().Checked = True
+                        OuterPosRadio8.Checked = True
                     Case 9
-                        GetOuterPosRadio9().Checked = True
+                        OuterPosRadio9.Checked = True
                     Case 10
-                        GetOuterPosRadio10().Checked = True
+                        OuterPosRadio10.Checked = True
                     Case 11
-                        GetOuterPosRadio11().Checked = True
+                        OuterPosRadio11.Checked = True
                     ' There is no outer radio for position 12. Positions 13 to 16 map to
                     ' RadioButton4 down to RadioButton1, in reverse order.
                     Case 13
-                        GetRadioButton4().Checked = True
+                        RadioButton4.Checked = True
                     Case 14
-                        GetRadioButton3().Checked = True
+                        RadioButton3.Checked = True
                     Case 15
-                        GetRadioButton2().Checked = True
+                        RadioButton2.Checked = True
                     Case 16
-                        GetRadioButton1().Checked = True
+                        RadioButton1.Checked = True
                 End Select
             Case 1
                 ' The inner set covers only positions 0 to 5, 7, 10 and 12. Other positions check
                 ' nothing, so an earlier selection stays visible.
                 Select Case _dendroStructure.Legend.Position
                     Case 0
-                        GetInnerPosRadio0().Checked = True
+                        InnerPosRadio0.Checked = True
                     Case 1
-                        GetInnerPosRadio1().Checked = True
+                        InnerPosRadio1.Checked = True
                     Case 2
-                        GetInnerPosRadio2().Checked = True
+                        InnerPosRadio2.Checked = True
                     Case 3
-                        GetInnerPosRadio3().Checked = True
+                        InnerPosRadio3.Checked = True
                     Case 4
-                        GetInnerPosRadio4().Checked = True
+                        InnerPosRadio4.Checked = True
                     Case 5
-                        GetInnerPosRadio5().Checked = True
+                        InnerPosRadio5.Checked = True
                     Case 7
-                        GetInnerPosRadio7().Checked = True
+                        InnerPosRadio7.Checked = True
                     Case 12
-                        GetInnerPosRadio12().Checked = True
+                        InnerPosRadio12.Checked = True
                     Case 10
-                        GetInnerPosRadio10().Checked = True
+                        InnerPosRadio10.Checked = True
                 End Select
         End Select
     End Sub
@@ -360,43 +360,43 @@ Partial Public NotInheritable Class DblDendroFrm
             ' Any nonzero flag counts as set. Setting Checked can raise the CheckedChanged
             ' handlers wired by the helpers above.
             If .CustomFont = 0 Then
-                GetCheckBox76().Checked = False
+                CheckBox76.Checked = False
             Else
-                GetCheckBox76().Checked = True
+                CheckBox76.Checked = True
             End If
             If .CustomLabel = 0 Then
-                GetCheckBox74().Checked = False
+                CheckBox74.Checked = False
             Else
-                GetCheckBox74().Checked = True
+                CheckBox74.Checked = True
             End If
             If .CustomLayout = 0 Then
-                GetCheckBox78().Checked = False
+                CheckBox78.Checked = False
             Else
-                GetCheckBox78().Checked = True
+                CheckBox78.Checked = True
             End If
             If .CustomTitle = 0 Then
-                GetCheckBox29().Checked = False
+                CheckBox29.Checked = False
             Else
-                GetCheckBox29().Checked = True
+                CheckBox29.Checked = True
             End If
             If .CustomSize = 0 Then
-                GetCheckBoxSlot29().Checked = False
+                CheckBoxSlot29.Checked = False
             Else
-                GetCheckBoxSlot29().Checked = True
+                CheckBoxSlot29.Checked = True
             End If
             If .NewColumn = 0 Then
-                GetCheckBoxSlot52().Checked = False
+                CheckBoxSlot52.Checked = False
             Else
-                GetCheckBoxSlot52().Checked = True
+                CheckBoxSlot52.Checked = True
             End If
             If .ShowVertSpace = 0 Then
-                GetCheckBox10().Checked = False
+                CheckBox10.Checked = False
             Else
-                GetCheckBox10().Checked = True
+                CheckBox10.Checked = True
             End If
             GetTextBox60().Text = .TxT.Text
             GetTextBox28().Text = .Title.Text
-            GetSymbolSizeSpinBox().Value = .SymbolSize
+            SymbolSizeSpinBox.Value = .SymbolSize
             GetSpinBox09().Value = .VerticalSpace
         End With
     End Sub
@@ -410,20 +410,20 @@ Partial Public NotInheritable Class DblDendroFrm
         With _dendroStructure.Line(lineIndex + 1)
             If Not isChecked Then
                 .Active = 0
-                GetLinePanel().Enabled = False
+                LinePanel.Enabled = False
             Else
                 .Active = 1
-                GetLinePanel().Enabled = True
+                LinePanel.Enabled = True
             End If
-            GetLineX1TextBox().Text = .X1
-            GetLineX2TextBox().Text = .X2
-            GetLineY1TextBox().Text = .Y1
-            GetLineY2TextBox().Text = .Y2
+            LineX1TextBox.Text = .X1
+            LineX2TextBox.Text = .X2
+            LineY1TextBox.Text = .Y1
+            LineY2TextBox.Text = .Y2
             ' The preview is drawn on a local reference and then handed back through
             ' SetLineSplitButton.
-            Dim lineButton As SplitButton = GetLineSplitButton()
+            Dim lineButton As SplitButton = LineSplitButton
             PlotRenderer3.DrawLinePreview(0, lineButton, .Line)
-            SetLineSplitButton(lineButton)
+            LineSplitButton = lineButton
         End With
         ' Legend labels are rebuilt from NumLines - 1, so they stay in step with the line that may
         ' have just been activated or deactivated.

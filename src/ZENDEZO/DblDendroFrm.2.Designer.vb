@@ -4,17 +4,9 @@ Partial Public NotInheritable Class DblDendroFrm
 
     Friend WithEvents _tsmItem10 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _tsmItem11 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _spinLegendMarginLeft As RenlevoControls.SpinBoxNC
-    Friend WithEvents _label167 As RenlevoControls.LabelNC
     Friend WithEvents _spinNumRows As RenlevoControls.SpinBoxNC
-    Friend WithEvents _label169 As RenlevoControls.LabelNC
-    Friend WithEvents _panel8 As RenlevoControls.PanelNC
-    Friend WithEvents _headingUnderline51 As RenlevoControls.HeadingUnderline
-    Friend WithEvents _tabControlNc1 As RenlevoControls.TabControlNC
     Friend WithEvents _tabPage4Legacy As System.Windows.Forms.TabPage
     Friend WithEvents _tabPage8Legacy As System.Windows.Forms.TabPage
-    Friend WithEvents _panelNc1 As RenlevoControls.PanelNC
-    Friend WithEvents _panelNc111 As RenlevoControls.PanelNC
     Friend WithEvents _radio5 As RenlevoControls.RadioButtonNC
     Friend WithEvents _radio14 As RenlevoControls.RadioButtonNC
     Friend WithEvents _radio9 As RenlevoControls.RadioButtonNC
@@ -36,24 +28,13 @@ Partial Public NotInheritable Class DblDendroFrm
     Friend WithEvents _radio10 As RenlevoControls.RadioButtonNC
     Friend WithEvents _radio7 As RenlevoControls.RadioButtonNC
     Friend WithEvents _radio6 As RenlevoControls.RadioButtonNC
-    Friend WithEvents _panelNc115 As RenlevoControls.PanelNC
     Friend WithEvents _spinGLabelSymbolSizeI As RenlevoControls.SpinBoxNC
     Friend WithEvents _btnGLabelFontI As RenlevoControls.ButtonNC
-    Friend WithEvents _panelNc120 As RenlevoControls.PanelNC
-    Friend WithEvents _panelNc127 As RenlevoControls.PanelNC
-    Friend WithEvents _headingUnderline25 As RenlevoControls.HeadingUnderline
-    Friend WithEvents _panelNc128 As RenlevoControls.PanelNC
     Friend WithEvents _textBoxRefLineY2 As RenlevoControls.TextBoxNC
-    Friend WithEvents _labelNc38 As RenlevoControls.LabelNC
     Friend WithEvents _textBoxRefLineX2 As RenlevoControls.TextBoxNC
-    Friend WithEvents _labelNc43 As RenlevoControls.LabelNC
     Friend WithEvents _textBoxRefLineY1 As RenlevoControls.TextBoxNC
-    Friend WithEvents _labelNc44 As RenlevoControls.LabelNC
     Friend WithEvents _textBoxRefLineX1 As RenlevoControls.TextBoxNC
     Friend WithEvents _btnRefLine As RenlevoControls.SplitButton
     Friend WithEvents _btnAddLine As RenlevoControls.ButtonNC
-    Friend WithEvents _labelNc2 As RenlevoControls.LabelNC
-    Friend WithEvents _labelNc3 As RenlevoControls.LabelNC
-    Friend WithEvents _labelNc14 As RenlevoControls.LabelNC
 End Class
 End Namespace

@@ -28,39 +28,39 @@ Partial Public NotInheritable Class DblDendroFrm
                         GetPanel3.Enabled = True
                     End If
                     If .CustomFont = 0 Then
-                        GetCheckBox42.Checked = False
+                        CheckBox42.Checked = False
                     Else
-                        GetCheckBox42.Checked = True
+                        CheckBox42.Checked = True
                     End If
                     If .CustomLayout = 0 Then
-                        GetCheckBox35.Checked = False
+                        CheckBox35.Checked = False
                     Else
-                        GetCheckBox35.Checked = True
+                        CheckBox35.Checked = True
                     End If
                     If .CustomTitle = 0 Then
-                        GetCheckBox362.Checked = False
+                        CheckBox362.Checked = False
                     Else
-                        GetCheckBox362.Checked = True
+                        CheckBox362.Checked = True
                     End If
                     If .CustomWidth = 0 Then
-                        GetCheckBox2.Checked = False
+                        CheckBox2.Checked = False
                     Else
-                        GetCheckBox2.Checked = True
+                        CheckBox2.Checked = True
                     End If
                     If .CustomLength = 0 Then
-                        GetCheckBox1.Checked = False
+                        CheckBox1.Checked = False
                     Else
-                        GetCheckBox1.Checked = True
+                        CheckBox1.Checked = True
                     End If
                     If .NewColumn = 0 Then
-                        GetCheckBoxSlot31.Checked = False
+                        CheckBoxSlot31.Checked = False
                     Else
-                        GetCheckBoxSlot31.Checked = True
+                        CheckBoxSlot31.Checked = True
                     End If
                     If .ShowVertSpace = 0 Then
-                        GetCheckBox13.Checked = False
+                        CheckBox13.Checked = False
                     Else
-                        GetCheckBox13.Checked = True
+                        CheckBox13.Checked = True
                     End If
                     GetTextBox1.Text = .TxT.Text
                     GetTextBox35.Text = .Title.Text
@@ -90,24 +90,24 @@ Partial Public NotInheritable Class DblDendroFrm
                         GetPanel112.Enabled = True
                     End If
                     If .CustomFont = 0 Then
-                        GetCheckBox6.Checked = False
+                        CheckBox6.Checked = False
                     Else
-                        GetCheckBox6.Checked = True
+                        CheckBox6.Checked = True
                     End If
                     If .CustomLayout = 0 Then
-                        GetCheckBox5.Checked = False
+                        CheckBox5.Checked = False
                     Else
-                        GetCheckBox5.Checked = True
+                        CheckBox5.Checked = True
                     End If
                     If .CustomTitle = 0 Then
-                        GetCheckBox41.Checked = False
+                        CheckBox41.Checked = False
                     Else
-                        GetCheckBox41.Checked = True
+                        CheckBox41.Checked = True
                     End If
                     If .CustomSize = 0 Then
-                        GetCheckBoxSlot38.Checked = False
+                        CheckBoxSlot38.Checked = False
                     Else
-                        GetCheckBoxSlot38.Checked = True
+                        CheckBoxSlot38.Checked = True
                     End If
                     GetTextBox2.Text = .TxT.Text
                     GetTextBox40.Text = .Title.Text
@@ -120,14 +120,14 @@ Partial Public NotInheritable Class DblDendroFrm
                         GetSpinBoxSlot36.Value = CDec(.SymbolSize)
                     End If
                     If .NewColumn = 0 Then
-                        GetCheckBoxSlot32.Checked = False
+                        CheckBoxSlot32.Checked = False
                     Else
-                        GetCheckBoxSlot32.Checked = True
+                        CheckBoxSlot32.Checked = True
                     End If
                     If .ShowVertSpace = 0 Then
-                        GetCheckBox16.Checked = False
+                        CheckBox16.Checked = False
                     Else
-                        GetCheckBox16.Checked = True
+                        CheckBox16.Checked = True
                     End If
                     GetSpinBox15.Value = CDec(.VerticalSpace)
                     ' The extra symbol legend is reapplied only while rows are not flipped.
@@ -165,11 +165,11 @@ Partial Public NotInheritable Class DblDendroFrm
         Private Sub LoadLocalizedText()
 
             With Me
-                .GetCheckBoxSlot33.Text = Reporting.StringTable.ReadString(147762)
+                .CheckBoxSlot33.Text = Reporting.StringTable.ReadString(147762)
 
-                .GetHeadingUnderline88.LabelText = Reporting.StringTable.ReadString(153880)
-                .GetHeadingUnderline70.LabelText = Reporting.StringTable.ReadString(147809)
-                .GetSettingsTab.Text = Reporting.StringTable.ReadString(153911)
+                .HeadingUnderline88.LabelText = Reporting.StringTable.ReadString(153880)
+                .HeadingUnderline70.LabelText = Reporting.StringTable.ReadString(147809)
+                .SettingsTab.Text = Reporting.StringTable.ReadString(153911)
 
             End With
 

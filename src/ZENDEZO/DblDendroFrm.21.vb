@@ -118,11 +118,11 @@ Partial Public NotInheritable Class DblDendroFrm
 
       ' These six buttons share OnButtonClick and likewise differ only by sender.
       AddHandler ToolButton.Click, AddressOf OnButtonClick
-      AddHandler GetBrowseButton.Click, AddressOf OnButtonClick
-      AddHandler GetButton342.Click, AddressOf OnButtonClick
-      AddHandler GetZoomInButton.Click, AddressOf OnButtonClick
-      AddHandler GetButton12.Click, AddressOf OnButtonClick
-      AddHandler GetZoomOutButton.Click, AddressOf OnButtonClick
+      AddHandler BrowseButton.Click, AddressOf OnButtonClick
+      AddHandler Button342.Click, AddressOf OnButtonClick
+      AddHandler ZoomInButton.Click, AddressOf OnButtonClick
+      AddHandler Button12.Click, AddressOf OnButtonClick
+      AddHandler ZoomOutButton.Click, AddressOf OnButtonClick
 
     End If
 
@@ -150,26 +150,26 @@ Partial Public NotInheritable Class DblDendroFrm
     ' both 0 and 1 disable it.
     If _dendroStructure.GradientRangeType = 0 Then
       GetPanel09.Enabled = False
-      GetRadioButton10.Checked = True
+      RadioButton10.Checked = True
     ElseIf _dendroStructure.GradientRangeType = 1 Then
       GetPanel09.Enabled = False
-      GetRadioButton09.Checked = True
+      RadioButton09.Checked = True
     Else
       GetPanel09.Enabled = True
-      GetRadioButton08.Checked = True
+      RadioButton08.Checked = True
     End If
 
-    SetTextBoxText(0, GetTextBox02, _dendroStructure.GradientRangeCustomMin)
+    SetTextBoxText(0, TextBox02, _dendroStructure.GradientRangeCustomMin)
 
-    SetTextBoxText(0, GetTextBox01, _dendroStructure.GradientRangeCustomMax)
+    SetTextBoxText(0, TextBox01, _dendroStructure.GradientRangeCustomMax)
 
-    WireSplitButton(GetSplitButton32, _dendroStructure.HeatmapFill)
+    WireSplitButton(SplitButton32, _dendroStructure.HeatmapFill)
 
-    SetSpinValue(GetSpinBoxNC2, _dendroStructure.HeatmapTransparency)
+    SetSpinValue(SpinBoxNc2, _dendroStructure.HeatmapTransparency)
 
-    ApplyFillStyle(GetSplitButton01, _dendroStructure.MissingValueFill)
+    ApplyFillStyle(SplitButton01, _dendroStructure.MissingValueFill)
 
-    SetSpinValue(GetSpinBox02, _dendroStructure.MissingValueTransparency)
+    SetSpinValue(SpinBox02, _dendroStructure.MissingValueTransparency)
 
     SetCheckAndControlEnabled(Check_HeatMapFrame, Btn_HeatMapFrame, _dendroStructure.ShowHeatMapFrame)
 
@@ -177,7 +177,7 @@ Partial Public NotInheritable Class DblDendroFrm
 
     ' Title slots 0 and 2 use separate item lists for Title1 and Title2 (Ttl1 and Ttl2). Slots 1
     ' and 3 give both titles the shared Ttl20 list.
-    SetCheckAndPanelEnabled(GetCheckBox162, PanelNC8, _dendroStructure.Labs.Title1(2).Active)
+    SetCheckAndPanelEnabled(CheckBox162, PanelNC8, _dendroStructure.Labs.Title1(2).Active)
     Dim Ttl1 As String = StringTable.ReadString(153928)
 
     Dim Ttl2 As String = StringTable.ReadString(154062)
@@ -186,65 +186,65 @@ Partial Public NotInheritable Class DblDendroFrm
 
     SetComboTextAndValue(GetComboBox25, Ttl1, _dendroStructure.Labs.Title1(2).Text)
 
-    SetCheckAndPanelEnabled(GetCheckBox20, PanelNC7, _dendroStructure.Labs.Title2(2).Active)
+    SetCheckAndPanelEnabled(CheckBox20, PanelNC7, _dendroStructure.Labs.Title2(2).Active)
 
-    SetComboTextAndValue(GetComboBox22, Ttl2, _dendroStructure.Labs.Title2(2).Text)
+    SetComboTextAndValue(ComboBox22, Ttl2, _dendroStructure.Labs.Title2(2).Text)
 
-    SetCheckAndPanelEnabled(GetCheckBox24, PanelNC6, _dendroStructure.Labs.Title1(3).Active)
+    SetCheckAndPanelEnabled(CheckBox24, PanelNC6, _dendroStructure.Labs.Title1(3).Active)
 
-    SetComboTextAndValue(GetComboBox21, Ttl20, _dendroStructure.Labs.Title1(3).Text)
-    SetCheckAndPanelEnabled(GetCheckBox23, PanelNC5, _dendroStructure.Labs.Title2(3).Active)
+    SetComboTextAndValue(ComboBox21, Ttl20, _dendroStructure.Labs.Title1(3).Text)
+    SetCheckAndPanelEnabled(CheckBox23, PanelNC5, _dendroStructure.Labs.Title2(3).Active)
 
-    SetComboTextAndValue(GetComboBox19, Ttl20, _dendroStructure.Labs.Title2(3).Text)
+    SetComboTextAndValue(ComboBox19, Ttl20, _dendroStructure.Labs.Title2(3).Text)
 
-    SetCheckAndPanelEnabled(GetCheckBoxNc3, PanelNC4, _dendroStructure.Labs.Title1(0).Active)
+    SetCheckAndPanelEnabled(CheckBoxNc3, PanelNC4, _dendroStructure.Labs.Title1(0).Active)
 
-    SetComboTextAndValue(GetComboBoxNc4, Ttl1, _dendroStructure.Labs.Title1(0).Text)
+    SetComboTextAndValue(ComboBoxNC4, Ttl1, _dendroStructure.Labs.Title1(0).Text)
 
-    SetCheckAndPanelEnabled(GetCheckBoxNc4, PanelNC3, _dendroStructure.Labs.Title2(0).Active)
+    SetCheckAndPanelEnabled(CheckBoxNc4, PanelNC3, _dendroStructure.Labs.Title2(0).Active)
 
-    SetComboTextAndValue(GetComboBoxNc3, Ttl2, _dendroStructure.Labs.Title2(0).Text)
+    SetComboTextAndValue(ComboBoxNc3, Ttl2, _dendroStructure.Labs.Title2(0).Text)
 
-    SetCheckAndPanelEnabled(GetCheckBoxNc1, PanelNC10, _dendroStructure.Labs.Title1(1).Active)
+    SetCheckAndPanelEnabled(CheckBoxNc1, PanelNC10, _dendroStructure.Labs.Title1(1).Active)
 
-    SetComboTextAndValue(GetComboBoxNc2, Ttl20, _dendroStructure.Labs.Title1(1).Text)
+    SetComboTextAndValue(ComboBoxNC2, Ttl20, _dendroStructure.Labs.Title1(1).Text)
 
-    SetCheckAndPanelEnabled(GetCheckBoxNc2, PanelNC9, _dendroStructure.Labs.Title2(1).Active)
+    SetCheckAndPanelEnabled(CheckBoxNc2, PanelNC9, _dendroStructure.Labs.Title2(1).Active)
 
-    SetComboTextAndValue(GetComboBoxNc1, Ttl20, _dendroStructure.Labs.Title2(1).Text)
+    SetComboTextAndValue(ComboBoxNC1, Ttl20, _dendroStructure.Labs.Title2(1).Text)
 
-    WireButtonClick(GetButton14)
+    WireButtonClick(Button14)
 
-    WireButtonClick(GetButton18)
-    WireButtonClick(GetButton26)
+    WireButtonClick(Button18)
+    WireButtonClick(Button26)
 
-    WireButtonClick(GetButton17)
+    WireButtonClick(Button17)
 
-    WireButtonClick(GetButtonNc4)
-    WireButtonClick(GetButtonNc6)
-    WireButtonClick(GetButtonNc5)
-    WireButtonClick(GetButtonNc3)
-    WireButtonClick(GetButtonNc24)
-    WireButtonClick(GetButtonNc22)
-    WireButtonClick(GetButtonNc20)
-    WireButtonClick(GetButtonNc18)
-    WireButtonClick(GetButtonNc23)
-    WireButtonClick(GetButtonNc21)
-    WireButtonClick(GetButtonNc19)
-    WireButtonClick(GetButtonNc17)
+    WireButtonClick(ButtonNc4)
+    WireButtonClick(ButtonNC6)
+    WireButtonClick(ButtonNc5)
+    WireButtonClick(ButtonNc3)
+    WireButtonClick(ButtonNc24)
+    WireButtonClick(ButtonNc22)
+    WireButtonClick(ButtonNc20)
+    WireButtonClick(ButtonNc18)
+    WireButtonClick(ButtonNc23)
+    WireButtonClick(ButtonNc21)
+    WireButtonClick(ButtonNc19)
+    WireButtonClick(ButtonNc17)
 
-    SetCheckAndPanelEnabled(GetCheckBox03, PanelNc24, _dendroStructure.GL.ShowGradientLegend)
+    SetCheckAndPanelEnabled(CheckBox03, PanelNc24, _dendroStructure.GL.ShowGradientLegend)
 
-    SetCheckAndControlEnabled(GetCheckBox01, SplitButton25, _dendroStructure.GL.ShowFrame)
+    SetCheckAndControlEnabled(CheckBox01, SplitButton25, _dendroStructure.GL.ShowFrame)
 
 
     SetCheckAndPanelEnabled(CheckBoxNc46, PanelNc47, _dendroStructure.GL.ShowTitle)
-    SetCheckAndPanelEnabled(GetCheckBox02, PanelNc30, _dendroStructure.GL.ShowLabels)
+    SetCheckAndPanelEnabled(CheckBox02, PanelNc30, _dendroStructure.GL.ShowLabels)
 
 
     Dim GLLtt As String = StringTable.ReadString(154214)
 
-    SetComboIndex(GetComboBox04, GLLtt, _dendroStructure.GL.Location)
+    SetComboIndex(ComboBox04, GLLtt, _dendroStructure.GL.Location)
 
     Dim GLTtt As String = StringTable.ReadString(138577)
 
@@ -265,13 +265,13 @@ Partial Public NotInheritable Class DblDendroFrm
     ' items.
     Dim GLTL As String = StringTable.ReadString(154257)
 
-    SetComboIndex(GetComboBox01, GLTL, _dendroStructure.GL.TitleLocation)
+    SetComboIndex(ComboBox01, GLTL, _dendroStructure.GL.TitleLocation)
 
     Dim GLLL As String = StringTable.ReadString(154257)
 
     SetComboIndex(ComboBoxNc34, GLLL, _dendroStructure.GL.LabelLocation)
 
-    SetSpinValue(GetSpinBox012, _dendroStructure.GL.Width)
+    SetSpinValue(SpinBox012, _dendroStructure.GL.Width)
 
     SetSpinValue(SpinBoxNc39, _dendroStructure.GL.LabelNumber)
 
@@ -279,9 +279,9 @@ Partial Public NotInheritable Class DblDendroFrm
 
     Dim GLT As String = StringTable.ReadString(154296)
 
-    SetComboTextAndValue(GetComboBox03, GLT, _dendroStructure.GL.Title.Text)
+    SetComboTextAndValue(ComboBox03, GLT, _dendroStructure.GL.Title.Text)
 
-    WireButtonClick(GetButton01)
+    WireButtonClick(Button01)
 
     WireButtonClick(ButtonNc36)
 
@@ -323,34 +323,34 @@ Partial Public NotInheritable Class DblDendroFrm
 
     WireButtonClick(ButtonNc31)
 
-    SetCheckAndPanelEnabled(GetCheckBox34, GetPanel29, _dendroStructure.Axis(1).Label.Active)
+    SetCheckAndPanelEnabled(CheckBox34, Panel29, _dendroStructure.Axis(1).Label.Active)
 
-    SetCheckAndPanelEnabled(GetCheckBox33, GetPanelNc6, _dendroStructure.Axis(0).Label.Active)
+    SetCheckAndPanelEnabled(checkBox33, PanelNC6, _dendroStructure.Axis(0).Label.Active)
 
-    SetCheckAndPanelEnabled(GetCheckBox54, GetPanelNc3, _dendroStructure.Axis(3).Label.Active)
+    SetCheckAndPanelEnabled(CheckBox54, PanelNC3, _dendroStructure.Axis(3).Label.Active)
 
-    SetCheckAndPanelEnabled(GetCheckBox32, GetPanelNc5, _dendroStructure.Axis(2).Label.Active)
-    SetComboTextAndValue(GetComboBox05, "Engagement in Problem Solving", _dendroStructure.Axis(1).Label.Text)
-    SetComboTextAndValue(GetComboBox06, "Components of Environmental Design", _dendroStructure.Axis(0).Label.Text)
-    SetComboTextAndValue(GetComboBoxNC2, "Components of Environmental Design", _dendroStructure.Axis(3).Label.Text)
-    SetComboTextAndValue(GetComboBoxNC1, "Ethnic Groups", _dendroStructure.Axis(2).Label.Text)
-    WireButtonClick(GetButton302)
+    SetCheckAndPanelEnabled(CheckBox32, PanelNC5, _dendroStructure.Axis(2).Label.Active)
+    SetComboTextAndValue(ComboBox05, "Engagement in Problem Solving", _dendroStructure.Axis(1).Label.Text)
+    SetComboTextAndValue(ComboBox06, "Components of Environmental Design", _dendroStructure.Axis(0).Label.Text)
+    SetComboTextAndValue(ComboBoxNC2, "Components of Environmental Design", _dendroStructure.Axis(3).Label.Text)
+    SetComboTextAndValue(ComboBoxNC1, "Ethnic Groups", _dendroStructure.Axis(2).Label.Text)
+    WireButtonClick(Button302)
 
-    WireButtonClick(GetButtonNc2)
+    WireButtonClick(ButtonNC2)
 
-    WireButtonClick(GetButtonNc12)
+    WireButtonClick(ButtonNc12)
 
-    WireButtonClick(GetButtonNc11)
+    WireButtonClick(ButtonNc11)
 
     WireButtonClick(ButtonNc21)
     WireButtonClick(ButtonNc20)
-    WireButtonClick(GetButton31)
-    WireButtonClick(GetButtonNc1)
-    WireButtonClick(GetButtonNc14)
-    WireButtonClick(GetButtonNc10)
-    WireButtonClick(GetButtonNc9)
-    WireButtonClick(GetButtonNc7)
-    WireButtonClick(GetButton16)
+    WireButtonClick(Button31)
+    WireButtonClick(ButtonNC1)
+    WireButtonClick(ButtonNc14)
+    WireButtonClick(ButtonNc10)
+    WireButtonClick(ButtonNc9)
+    WireButtonClick(ButtonNc7)
+    WireButtonClick(Button16)
 
     FillCommentList(0)
 
@@ -372,8 +372,8 @@ Partial Public NotInheritable Class DblDendroFrm
     SetComboTextAndValue(ComboBox3, minItems, _dendroStructure.Axis(0).Ref.MinHold)
 
     Dim maxItems As String = StringTable.ReadString(59763)
-    SetComboTextAndValue(GetFilterCombo, maxItems, _dendroStructure.Axis(3).Ref.MaxHold)
-    SetComboTextAndValue(GetSortCombo, maxItems, _dendroStructure.Axis(0).Ref.MaxHold)
+    SetComboTextAndValue(FilterCombo, maxItems, _dendroStructure.Axis(3).Ref.MaxHold)
+    SetComboTextAndValue(SortCombo, maxItems, _dendroStructure.Axis(0).Ref.MaxHold)
 
     minItems = StringTable.ReadString(59840)
     SetComboTextAndValue(ComboBox13, minItems, _dendroStructure.Axis(3).Ref.MinLineStr)
@@ -390,84 +390,84 @@ Partial Public NotInheritable Class DblDendroFrm
     SetComboTextAndValue(ComboBox14, crossItems, _dendroStructure.Axis(2).CrossesAxis)
 
     Dim gridItems As String = StringTable.ReadString(60067)
-    SetComboTextAndValue(GetComboBox08, gridItems, _dendroStructure.GridLine1(0).Txt)
+    SetComboTextAndValue(ComboBox08, gridItems, _dendroStructure.GridLine1(0).Txt)
 
-    SetComboTextAndValue(GetComboBox07, gridItems, _dendroStructure.GridLine2(0).Txt)
+    SetComboTextAndValue(ComboBox07, gridItems, _dendroStructure.GridLine2(0).Txt)
 
     SetComboTextAndValue(ComboBox1, gridItems, _dendroStructure.GridLine1(1).Txt)
 
-    SetComboTextAndValue(GetComboBox09, gridItems, _dendroStructure.GridLine2(1).Txt)
+    SetComboTextAndValue(ComboBox09, gridItems, _dendroStructure.GridLine2(1).Txt)
 
     ' The extra lines are built from the count, the array and the end flags, together with both
     ' GridLine1 and GridLine2 entries at index 0 and 1. The legend labels are rebuilt right after.
     PlotFormFactory.BuildExtraLines(_dendroStructure.NumExtraLines, _dendroStructure.ExtraLines, _dendroStructure.ExtraLineAddEnds, _dendroStructure.GridLine1(0), _dendroStructure.GridLine2(0), _dendroStructure.GridLine1(1), _dendroStructure.GridLine2(1))
     RebuildLegendLabels()
 
-    SetCheckAndPanelEnabled(GetCheckBox37, GetPanel35, _dendroStructure.Axis(0).Line.Active)
+    SetCheckAndPanelEnabled(CheckBox37, Panel35, _dendroStructure.Axis(0).Line.Active)
 
-    SetCheckAndPanelEnabled(GetCheckBox36, GetPanelNc7, _dendroStructure.Axis(1).Line.Active)
+    SetCheckAndPanelEnabled(CheckBox36, PanelNC7, _dendroStructure.Axis(1).Line.Active)
 
-    SetCheckAndPanelEnabled(GetCheckBox50, PanelNC13, _dendroStructure.Axis(2).Line.Active)
+    SetCheckAndPanelEnabled(CheckBox50, PanelNC13, _dendroStructure.Axis(2).Line.Active)
 
-    SetCheckAndPanelEnabled(GetCheckBox49, PanelNC12, _dendroStructure.Axis(3).Line.Active)
+    SetCheckAndPanelEnabled(CheckBox49, PanelNC12, _dendroStructure.Axis(3).Line.Active)
 
-    ApplyLineGroups(GetSplitButton2, _dendroStructure.Parms.NonClusterLineRows)
+    ApplyLineGroups(SplitButton2, _dendroStructure.Parms.NonClusterLineRows)
 
-    ApplyLineGroups(GetSplitButton02, _dendroStructure.Parms.NonClusterLineVars)
+    ApplyLineGroups(SplitButton02, _dendroStructure.Parms.NonClusterLineVars)
 
-    ApplyLineGroups(GetSplitButton1, _dendroStructure.Axis(0).Line)
-    ApplyLineGroups(GetSplitButton3, _dendroStructure.Axis(1).Line)
-    ApplyLineGroups(GetSplitButton4, _dendroStructure.Axis(2).Line)
-    ApplyLineGroups(GetSplitButton22, _dendroStructure.Axis(3).Line)
+    ApplyLineGroups(SplitButton1, _dendroStructure.Axis(0).Line)
+    ApplyLineGroups(SplitButton3, _dendroStructure.Axis(1).Line)
+    ApplyLineGroups(SplitButton4, _dendroStructure.Axis(2).Line)
+    ApplyLineGroups(SplitButton22, _dendroStructure.Axis(3).Line)
 
-    WireButtonClick(GetCancelButton)
+    WireButtonClick(CancelButton)
 
-    WireButtonClick(GetOkButton)
+    WireButtonClick(OkButton)
 
-    SetCheckAndPanelEnabled(GetCheckBox47, GetPanelNc8, _dendroStructure.Axis(0).Ref.Active)
+    SetCheckAndPanelEnabled(CheckBox47, PanelNC8, _dendroStructure.Axis(0).Ref.Active)
 
-    SetCheckAndPanelEnabled(GetCheckBox48, GetPanelNc1, _dendroStructure.Axis(1).Ref.Active)
+    SetCheckAndPanelEnabled(CheckBox48, PanelNC1, _dendroStructure.Axis(1).Ref.Active)
 
-    SetCheckAndPanelEnabled(GetCheckBox52, GetPanelNc9, _dendroStructure.Axis(3).Ref.Active)
+    SetCheckAndPanelEnabled(CheckBox52, panelNc9, _dendroStructure.Axis(3).Ref.Active)
 
-    SetCheckAndPanelEnabled(GetCheckBox51, GetPanelNc2, _dendroStructure.Axis(2).Ref.Active)
+    SetCheckAndPanelEnabled(CheckBox51, PanelNC2, _dendroStructure.Axis(2).Ref.Active)
 
-    WireButtonClick(GetButton39)
+    WireButtonClick(Button39)
 
-    WireButtonClick(GetButtonNc13)
+    WireButtonClick(ButtonNc13)
 
-    WireButtonClick(GetButtonNc15)
-    WireButtonClick(GetButton40)
+    WireButtonClick(ButtonNc15)
+    WireButtonClick(Button40)
 
-    WireButtonClick(GetButtonNC7)
+    WireButtonClick(ButtonNc7)
 
-    WireButtonClick(GetButton05)
+    WireButtonClick(Button05)
 
     ApplyAxisLabelLayout()
 
-    SetCheckAndPanelEnabled(GetCheckBox46, PanelNC11, _dendroStructure.Axis(0).TickMajor.Active)
+    SetCheckAndPanelEnabled(CheckBox46, PanelNC11, _dendroStructure.Axis(0).TickMajor.Active)
 
     SetCheckAndPanelEnabled(CheckBox6, Panel7, _dendroStructure.Axis(1).TickMajor.Active)
 
-    SetCheckAndPanelEnabled(GetCheckBoxNC2, GetPanelNC2, _dendroStructure.Axis(0).TickMinor.Active)
+    SetCheckAndPanelEnabled(CheckBoxNc2, PanelNC2, _dendroStructure.Axis(0).TickMinor.Active)
 
-    SetCheckAndPanelEnabled(GetCheckBoxNC1, Panel10, _dendroStructure.Axis(1).TickMinor.Active)
+    SetCheckAndPanelEnabled(CheckBoxNc1, Panel10, _dendroStructure.Axis(1).TickMinor.Active)
 
     SetCheckAndPanelEnabled(CheckBox7, Panel8, _dendroStructure.Axis(2).TickMajor.Active)
 
-    SetCheckAndPanelEnabled(GetCheckBox53, PanelNC14, _dendroStructure.Axis(3).TickMajor.Active)
+    SetCheckAndPanelEnabled(CheckBox53, PanelNC14, _dendroStructure.Axis(3).TickMajor.Active)
 
-    WireButtonClick(GetButton382)
+    WireButtonClick(Button382)
 
-    WireButtonClick(GetButtonNC3)
+    WireButtonClick(ButtonNc3)
 
     WireButtonClick(Button1)
 
-    WireButtonClick(GetButtonNC1)
+    WireButtonClick(ButtonNC1)
 
     WireButtonClick(Button2)
 
-    WireButtonClick(GetButtonNc16)
+    WireButtonClick(ButtonNc16)
 
     WireButtonClick(GetButton042)
 
@@ -485,92 +485,92 @@ Partial Public NotInheritable Class DblDendroFrm
     ApplySymbolImage(GetSplitButton54, _dendroStructure.ExtraSymbols.Group(1))
 
     FillSymbolGroupList(0)
-    WireButtonClick(GetRefreshButton)
+    WireButtonClick(RefreshButton)
 
-    WireButtonClick(GetApplyButton)
+    WireButtonClick(ApplyButton)
 
-    WireButtonClick(GetExportButton)
+    WireButtonClick(ExportButton)
 
-    WireButtonClick(GetPrintButton)
+    WireButtonClick(PrintButton)
 
-    WireButtonClick(GetCloseButton)
+    WireButtonClick(CloseButton)
 
-    WireButtonClick(GetHelpButton)
+    WireButtonClick(HelpButton)
 
-    WireButtonClick(GetPreviousButton)
+    WireButtonClick(PreviousButton)
 
-    WireButtonClick(GetNextButton)
+    WireButtonClick(NextButton)
 
     FillLegendEntryList(0)
 
     FillOrderList(0)
 
-    SetCheckAndPanelEnabled(GetEnableCheck, GetContentPanel, _dendroStructure.PD.ShowBackgroundFrame)
+    SetCheckAndPanelEnabled(EnableCheck, ContentPanel, _dendroStructure.PD.ShowBackgroundFrame)
 
-    SetCheckAndPanelEnabled(GetShowCheck, GetMainPanel, _dendroStructure.PD.ShowBackgroundFill)
+    SetCheckAndPanelEnabled(ShowCheck, MainPanel, _dendroStructure.PD.ShowBackgroundFill)
 
-    SetCheckAndPanelEnabled(GetFirstCheckBox, GetSidePanel2, _dendroStructure.PD.ShowInteriorFill)
+    SetCheckAndPanelEnabled(FirstCheckBox, SidePanel2, _dendroStructure.PD.ShowInteriorFill)
 
-    ApplyLineGroups(GetSplitAction, _dendroStructure.PD.BackgroundFrame)
+    ApplyLineGroups(SplitAction, _dendroStructure.PD.BackgroundFrame)
 
-    ApplyFillStyle(GetSplitButton28, _dendroStructure.PD.BackgroundFill)
+    ApplyFillStyle(SplitButton28, _dendroStructure.PD.BackgroundFill)
 
-    ApplyFillStyle(GetSplitButton12, _dendroStructure.Parms.NonClusterFillRows)
+    ApplyFillStyle(SplitButton12, _dendroStructure.Parms.NonClusterFillRows)
 
-    ApplyFillStyle(GetSplitButton012, _dendroStructure.Parms.NonClusterFillVars)
+    ApplyFillStyle(SplitButton012, _dendroStructure.Parms.NonClusterFillVars)
 
-    ApplyFillStyle(GetSplitButton27, _dendroStructure.PD.InteriorFill)
+    ApplyFillStyle(SplitButton27, _dendroStructure.PD.InteriorFill)
 
     SetSpinValue(SpinBox3, _dendroStructure.PD.BackgroundTransparency)
 
     SetSpinValue(SpinBox22, _dendroStructure.PD.InteriorTransparency)
 
-    SetSpinValue(GetSpinBoxNC1, _dendroStructure.Parms.NonClusterTransparencyRows)
+    SetSpinValue(SpinBoxNc1, _dendroStructure.Parms.NonClusterTransparencyRows)
 
-    SetSpinValue(GetSpinBox022, _dendroStructure.Parms.NonClusterTransparencyVars)
+    SetSpinValue(SpinBox022, _dendroStructure.Parms.NonClusterTransparencyVars)
 
-    SetSpinValue(GetSpinBoxNc1, _dendroStructure.PD.Margin(2))
-    SetSpinValue(GetSpinBoxNc2, _dendroStructure.PD.Margin(3))
+    SetSpinValue(SpinBoxNc1, _dendroStructure.PD.Margin(2))
+    SetSpinValue(SpinBoxNc2, _dendroStructure.PD.Margin(3))
 
     SetSpinValue(SpinBox12, _dendroStructure.PD.Margin(0))
 
-    SetSpinValue(GetSpinBoxNc3, _dendroStructure.PD.Margin(1))
+    SetSpinValue(SpinBoxNc3, _dendroStructure.PD.Margin(1))
 
-    SetSpinValue(GetSpinBoxNC4, _dendroStructure.Parms.SpaceRows)
+    SetSpinValue(SpinBoxNC4, _dendroStructure.Parms.SpaceRows)
 
-    SetSpinValue(GetSpinBoxNC3, _dendroStructure.Parms.SpaceVars)
+    SetSpinValue(SpinBoxNc3, _dendroStructure.Parms.SpaceVars)
 
-    WireButtonClick(GetButtonNC5)
+    WireButtonClick(ButtonNc5)
 
-    WireButtonClick(GetButtonNC4)
+    WireButtonClick(ButtonNc4)
 
-    WireButtonClick(GetButton03)
+    WireButtonClick(Button03)
 
-    WireButtonClick(GetButton02)
+    WireButtonClick(Button02)
 
-    SetCheckAndPanelEnabled(GetCheckBoxNC4, GetPanelNC5, _dendroStructure.Parms.ShowClusterFillRows)
+    SetCheckAndPanelEnabled(CheckBoxNc4, PanelNC5, _dendroStructure.Parms.ShowClusterFillRows)
 
-    SetCheckAndPanelEnabled(GetCheckBoxNC6, GetPanelNC8, _dendroStructure.Parms.ShowClusterLineRows)
+    SetCheckAndPanelEnabled(CheckBoxNC6, PanelNC8, _dendroStructure.Parms.ShowClusterLineRows)
 
-    SetCheckAndPanelEnabled(GetCheckBoxNC5, GetPanelNC7, _dendroStructure.Parms.ShowNonClusterLineRows)
+    SetCheckAndPanelEnabled(CheckBoxNC5, PanelNC7, _dendroStructure.Parms.ShowNonClusterLineRows)
 
-    SetCheckAndPanelEnabled(GetCheckBoxNC3, GetPanelNC4, _dendroStructure.Parms.ShowNonClusterFillRows)
+    SetCheckAndPanelEnabled(CheckBoxNc3, PanelNC4, _dendroStructure.Parms.ShowNonClusterFillRows)
 
-    SetCheckAndPanelEnabled(GetCheckBox05, GetPanel033, _dendroStructure.Parms.ShowClusterFillVars)
+    SetCheckAndPanelEnabled(CheckBox05, Panel033, _dendroStructure.Parms.ShowClusterFillVars)
 
-    SetCheckAndPanelEnabled(GetCheckBox072, GetPanel062, _dendroStructure.Parms.ShowClusterLineVars)
+    SetCheckAndPanelEnabled(CheckBox072, Panel062, _dendroStructure.Parms.ShowClusterLineVars)
 
-    SetCheckAndPanelEnabled(GetCheckBox06, GetPanel05, _dendroStructure.Parms.ShowNonClusterLineVars)
+    SetCheckAndPanelEnabled(CheckBox06, Panel05, _dendroStructure.Parms.ShowNonClusterLineVars)
 
-    SetCheckAndPanelEnabled(GetCheckBox04, GetPanel022, _dendroStructure.Parms.ShowNonClusterFillVars)
+    SetCheckAndPanelEnabled(CheckBox04, Panel022, _dendroStructure.Parms.ShowNonClusterFillVars)
 
-    SetCheckOnly(GetCheckBox022, _dendroStructure.Parms.TrunkVars)
+    SetCheckOnly(CheckBox022, _dendroStructure.Parms.TrunkVars)
 
-    SetCheckOnly(GetCheckBox012, _dendroStructure.Parms.TrunkRows)
+    SetCheckOnly(CheckBox012, _dendroStructure.Parms.TrunkRows)
 
-    SetSpinValue(GetSpinBoxNcFifth, _dendroStructure.PD.DataHeight)
+    SetSpinValue(SpinBoxNcFifth, _dendroStructure.PD.DataHeight)
 
-    SetSpinValue(GetSpinBoxNcFourth, _dendroStructure.PD.DataWidth)
+    SetSpinValue(SpinBoxNcFourth, _dendroStructure.PD.DataWidth)
 
     ' These three panels are disabled on every load, whatever the saved settings hold.
     GetPanel3.Enabled = False
@@ -585,107 +585,107 @@ Partial Public NotInheritable Class DblDendroFrm
     FillSymbolRefList(0)
 
     FillLegendLabels(0)
-    WireButtonClick(GetButtonNc8)
+    WireButtonClick(ButtonNc8)
 
-    WireButtonClick(GetButton04)
+    WireButtonClick(Button04)
 
     SyncLegendRadioButtons()
-    SetCheckAndPanelEnabled(GetCheckBox07, GetPanelSlot54, _dendroStructure.Legend.Label.Active)
+    SetCheckAndPanelEnabled(CheckBox07, PanelSlot54, _dendroStructure.Legend.Label.Active)
 
-    SetCheckAndPanelEnabled(GetCheckBox023, GetPanel032, _dendroStructure.Legend.Label2.Active)
+    SetCheckAndPanelEnabled(CheckBox023, Panel032, _dendroStructure.Legend.Label2.Active)
 
-    SetCheckOnly(GetCheckBox15, _dendroStructure.Legend.Active)
+    SetCheckOnly(CheckBox15, _dendroStructure.Legend.Active)
 
-    SetCheckAndPanelEnabled(GetCheckBoxNc, GetPanelNc, _dendroStructure.Legend.ShowFrame)
+    SetCheckAndPanelEnabled(CheckBoxNc, PanelNc, _dendroStructure.Legend.ShowFrame)
 
-    SetCheckAndPanelEnabled(GetCheckBoxNcSecond, GetPanelNcSecond, _dendroStructure.Legend.ShowFill)
+    SetCheckAndPanelEnabled(CheckBoxNcSecond, PanelNcSecond, _dendroStructure.Legend.ShowFill)
 
     ' ShowGroups drives both the check box and two panels at once.
-    SetCheckAndTwoPanelsEnabled(GetCheckBoxSlot33, GetPanelSlot34, GetPanel26, _dendroStructure.Legend.ShowGroups)
+    SetCheckAndTwoPanelsEnabled(CheckBoxSlot33, PanelSlot34, Panel26, _dendroStructure.Legend.ShowGroups)
 
     ' The legend controls show entry 1 of GLab, VLab and SLab. Entry 0 is read only for symbol
     ' size, width and length further down.
-    SetCheckOnly(GetCheckBoxSlot52, _dendroStructure.Legend.GLab(1).NewColumn)
+    SetCheckOnly(CheckBoxSlot52, _dendroStructure.Legend.GLab(1).NewColumn)
 
-    SetCheckOnly(GetCheckBoxSlot31, _dendroStructure.Legend.VLab(1).NewColumn)
+    SetCheckOnly(CheckBoxSlot31, _dendroStructure.Legend.VLab(1).NewColumn)
 
-    SetCheckOnly(GetCheckBoxSlot32, _dendroStructure.Legend.SLab(1).NewColumn)
+    SetCheckOnly(CheckBoxSlot32, _dendroStructure.Legend.SLab(1).NewColumn)
 
-    SetCheckAndPanelEnabled(GetCheckBox10, GetPanel08, _dendroStructure.Legend.GLab(1).ShowVertSpace)
+    SetCheckAndPanelEnabled(CheckBox10, Panel08, _dendroStructure.Legend.GLab(1).ShowVertSpace)
 
-    SetCheckAndPanelEnabled(GetCheckBox13, GetPanel11, _dendroStructure.Legend.VLab(1).ShowVertSpace)
+    SetCheckAndPanelEnabled(CheckBox13, Panel11, _dendroStructure.Legend.VLab(1).ShowVertSpace)
 
-    SetCheckAndPanelEnabled(GetCheckBox16, GetPanel14, _dendroStructure.Legend.SLab(1).ShowVertSpace)
+    SetCheckAndPanelEnabled(CheckBox16, Panel14, _dendroStructure.Legend.SLab(1).ShowVertSpace)
 
-    SetCheckAndPanelEnabled(GetCheckBox29, GetPanel27, _dendroStructure.Legend.GLab(1).CustomTitle)
+    SetCheckAndPanelEnabled(CheckBox29, Panel27, _dendroStructure.Legend.GLab(1).CustomTitle)
 
-    SetCheckAndPanelEnabled(GetCheckBox362, GetPanel32, _dendroStructure.Legend.VLab(1).CustomTitle)
+    SetCheckAndPanelEnabled(CheckBox362, Panel32, _dendroStructure.Legend.VLab(1).CustomTitle)
 
-    SetCheckAndPanelEnabled(GetCheckBox41, GetPanel37, _dendroStructure.Legend.SLab(1).CustomTitle)
+    SetCheckAndPanelEnabled(CheckBox41, Panel37, _dendroStructure.Legend.SLab(1).CustomTitle)
 
     Dim Lab12 As String = StringTable.ReadString(60160)
 
-    SetComboTextAndValue(GetComboBox12, Lab12, _dendroStructure.Legend.Label.Text)
+    SetComboTextAndValue(ComboBox12, Lab12, _dendroStructure.Legend.Label.Text)
 
-    SetComboTextAndValue(GetComboBox052, Lab12, _dendroStructure.Legend.Label2.Text)
+    SetComboTextAndValue(ComboBox052, Lab12, _dendroStructure.Legend.Label2.Text)
 
-    ApplyFillStyle(GetSplitButtonSecond, _dendroStructure.Legend.Fill)
+    ApplyFillStyle(SplitButtonSecond, _dendroStructure.Legend.Fill)
 
-    ApplyLineGroups(GetSplitButton, _dendroStructure.Legend.Frame)
+    ApplyLineGroups(SplitButton, _dendroStructure.Legend.Frame)
 
-    WireButtonClick(GetButton13)
+    WireButtonClick(Button13)
 
-    WireButtonClick(GetButton06)
+    WireButtonClick(Button06)
 
-    WireButtonClick(GetButton622)
+    WireButtonClick(Button622)
 
     WireButtonClick(LegendFormatButton)
 
-    WireButtonClick(GetButton72)
+    WireButtonClick(Button72)
 
-    WireButtonClick(GetButton64)
+    WireButtonClick(Button64)
 
-    WireButtonClick(GetButton2)
+    WireButtonClick(Button2)
 
-    WireButtonClick(GetButton6)
+    WireButtonClick(Button6)
 
-    WireButtonClick(GetButton1)
+    WireButtonClick(Button1)
 
-    WireButtonClick(GetButton5)
+    WireButtonClick(Button5)
 
-    WireButtonClick(GetButton4)
+    WireButtonClick(Button4)
 
-    WireButtonClick(GetButton8)
+    WireButtonClick(Button8)
 
-    WireButtonClick(GetButton3)
+    WireButtonClick(Button3)
 
-    WireButtonClick(GetButton7)
+    WireButtonClick(Button7)
 
     OnCleanupEmpty()
 
     SetSpinValue(Spin_NumVars, _dendroStructure.Ex.NumVars)
 
-    SetSpinValue(GetSpinBox03, _dendroStructure.Ex.MaxVariableClusters)
+    SetSpinValue(SpinBox03, _dendroStructure.Ex.MaxVariableClusters)
 
     SetSpinValue(Spin_NumRows, _dendroStructure.Ex.NumRows)
 
     SetSpinValue(SpinBoxNc05, _dendroStructure.Ex.MaxRowClusters)
 
-    WireButtonClick(GetCopyButton)
+    WireButtonClick(CopyButton)
 
-    WireButtonClick(GetButton312)
+    WireButtonClick(Button312)
 
-    WireButtonClick(GetButton30)
+    WireButtonClick(Button30)
 
     WireButtonClick(GetButton34)
 
-    WireButtonClick(GetButton33)
+    WireButtonClick(Button33)
 
-    WireButtonClick(GetButton392)
+    WireButtonClick(Button392)
 
-    WireButtonClick(GetButton38)
+    WireButtonClick(Button38)
 
-    SetSpinValue(GetSpinBoxNc, _dendroStructure.Legend.Transparency)
+    SetSpinValue(SpinBoxNc, _dendroStructure.Legend.Transparency)
 
     Dim groupColorItems As String = StringTable.ReadString(155239)
     Dim widthSourceItems As String = _exportPath & StringTable.ReadString(60512)
@@ -697,29 +697,29 @@ Partial Public NotInheritable Class DblDendroFrm
     Dim directionItems As String = StringTable.ReadString(61168)
     Dim columnItems As String = StringTable.ReadString(61201)
 
-    SetComboIndex(GetComboBoxSlot27, symDisplayItems, _dendroStructure.Legend.GLabSymDisplayType)
+    SetComboIndex(ComboBoxSlot27, symDisplayItems, _dendroStructure.Legend.GLabSymDisplayType)
 
-    SetComboIndex(GetComboBoxSlot25, symSizeItems, _dendroStructure.Legend.GLabUseActualSymSize)
+    SetComboIndex(ComboBoxSlot25, symSizeItems, _dendroStructure.Legend.GLabUseActualSymSize)
 
-    SetComboIndex(GetComboBoxSlot39, squaresItems, _dendroStructure.Legend.SLabDisplayAsSquares)
+    SetComboIndex(ComboBoxSlot39, squaresItems, _dendroStructure.Legend.SLabDisplayAsSquares)
 
-    SetComboIndex(GetComboBoxSlot41, symSizeItems, _dendroStructure.Legend.SLabUseActualSymSize)
+    SetComboIndex(ComboBoxSlot41, symSizeItems, _dendroStructure.Legend.SLabUseActualSymSize)
 
-    SetComboIndex(GetComboBoxSlot48, columnItems, _dendroStructure.Legend.NumColumns)
+    SetComboIndex(ComboBoxSlot48, columnItems, _dendroStructure.Legend.NumColumns)
 
-    SetComboIndex(GetComboBoxSlot51, directionItems, _dendroStructure.Legend.EntryDirection)
+    SetComboIndex(ComboBoxSlot51, directionItems, _dendroStructure.Legend.EntryDirection)
 
-    SetComboIndex(GetComboBoxSlot23, vertSpacingItems, _dendroStructure.Legend.VertSpacingType)
+    SetComboIndex(ComboBoxSlot23, vertSpacingItems, _dendroStructure.Legend.VertSpacingType)
 
-    SetComboIndex(GetComboBox92, groupColorItems, _dendroStructure.Legend.GLabColorSource)
+    SetComboIndex(ComboBox92, groupColorItems, _dendroStructure.Legend.GLabColorSource)
 
-    SetComboIndex(GetComboBox1, StringTable.ReadString(60469), _dendroStructure.Legend.VLabColorSource)
+    SetComboIndex(ComboBox1, StringTable.ReadString(60469), _dendroStructure.Legend.VLabColorSource)
 
-    SetComboIndex(GetComboBox3, widthSourceItems, _dendroStructure.Legend.VLabWidthSource)
+    SetComboIndex(ComboBox3, widthSourceItems, _dendroStructure.Legend.VLabWidthSource)
 
-    SetComboIndex(GetComboBox2, symColorItems, _dendroStructure.Legend.SLabColorSource)
+    SetComboIndex(ComboBox2, symColorItems, _dendroStructure.Legend.SLabColorSource)
 
-    SetComboIndex(GetSelectorComboBox, StringTable.ReadString(155379), _dendroStructure.Legend.ActiveOnlyIfMultiGroups)
+    SetComboIndex(SelectorComboBox, StringTable.ReadString(155379), _dendroStructure.Legend.ActiveOnlyIfMultiGroups)
 
     OnFormLoadEmpty()
 
@@ -738,17 +738,17 @@ Partial Public NotInheritable Class DblDendroFrm
 
     ' Symbol sizes, widths and lengths are loaded for both entry 0 and entry 1 of the legend label
     ' arrays.
-    SetSpinValue(GetSpinBox86, _dendroStructure.Legend.GLab(0).SymbolSize)
+    SetSpinValue(SpinBox86, _dendroStructure.Legend.GLab(0).SymbolSize)
 
     SetSpinValue(SpinGroupSymbolSize, _dendroStructure.Legend.GLab(1).SymbolSize)
 
-    SetSpinValue(GetSpinBoxSlot45, _dendroStructure.Legend.SLab(0).SymbolSize)
+    SetSpinValue(SpinBoxSlot45, _dendroStructure.Legend.SLab(0).SymbolSize)
 
     SetSpinValue(GetSpinBoxSlot36, _dendroStructure.Legend.SLab(1).SymbolSize)
 
-    SetSpinValue(GetSpinBox3, _dendroStructure.Legend.VLab(0).Width)
+    SetSpinValue(SpinBox3, _dendroStructure.Legend.VLab(0).Width)
 
-    SetSpinValue(GetSpinBox4, _dendroStructure.Legend.VLab(0).Length)
+    SetSpinValue(SpinBox4, _dendroStructure.Legend.VLab(0).Length)
 
     SetSpinValue(GetSpinBox2, _dendroStructure.Legend.VLab(1).Width)
 
@@ -768,57 +768,57 @@ Partial Public NotInheritable Class DblDendroFrm
 
     SetTextBoxText(1, GetTextBox2, _dendroStructure.Legend.SLab(1).TxT.Text)
 
-    SetCheckAndPanelEnabled(GetCheckBox76, GetPanel100, _dendroStructure.Legend.GLab(1).CustomFont)
+    SetCheckAndPanelEnabled(CheckBox76, Panel100, _dendroStructure.Legend.GLab(1).CustomFont)
 
-    SetCheckAndPanelEnabled(GetCheckBox74, GetPanel1022, _dendroStructure.Legend.GLab(1).CustomLabel)
+    SetCheckAndPanelEnabled(CheckBox74, Panel1022, _dendroStructure.Legend.GLab(1).CustomLabel)
 
-    SetCheckAndPanelEnabled(GetCheckBox78, GetPanel98, _dendroStructure.Legend.GLab(1).CustomLayout)
+    SetCheckAndPanelEnabled(CheckBox78, Panel98, _dendroStructure.Legend.GLab(1).CustomLayout)
 
-    SetCheckAndPanelEnabled(GetCheckBoxSlot29, GetPanelSlot30, _dendroStructure.Legend.GLab(1).CustomSize)
+    SetCheckAndPanelEnabled(CheckBoxSlot29, PanelSlot30, _dendroStructure.Legend.GLab(1).CustomSize)
 
-    SetCheckAndPanelEnabled(GetCheckBox42, GetPanel7, _dendroStructure.Legend.VLab(1).CustomFont)
+    SetCheckAndPanelEnabled(CheckBox42, Panel7, _dendroStructure.Legend.VLab(1).CustomFont)
 
-    SetCheckAndPanelEnabled(GetCheckBox35, GetPanel6, _dendroStructure.Legend.VLab(1).CustomLayout)
+    SetCheckAndPanelEnabled(CheckBox35, Panel6, _dendroStructure.Legend.VLab(1).CustomLayout)
 
-    SetCheckAndPanelEnabled(GetCheckBox2, GetPanel5, _dendroStructure.Legend.VLab(1).CustomWidth)
+    SetCheckAndPanelEnabled(CheckBox2, panel5, _dendroStructure.Legend.VLab(1).CustomWidth)
 
-    SetCheckAndPanelEnabled(GetCheckBox1, GetPanel4, _dendroStructure.Legend.VLab(1).CustomLength)
+    SetCheckAndPanelEnabled(CheckBox1, Panel4, _dendroStructure.Legend.VLab(1).CustomLength)
 
-    SetCheckAndPanelEnabled(GetCheckBox6, GetPanel13, _dendroStructure.Legend.SLab(1).CustomFont)
+    SetCheckAndPanelEnabled(CheckBox6, panel13, _dendroStructure.Legend.SLab(1).CustomFont)
 
-    SetCheckAndPanelEnabled(GetCheckBox5, GetPanel122, _dendroStructure.Legend.SLab(1).CustomLayout)
+    SetCheckAndPanelEnabled(CheckBox5, Panel122, _dendroStructure.Legend.SLab(1).CustomLayout)
 
-    SetCheckAndPanelEnabled(GetCheckBoxSlot38, GetPanelSlot35, _dendroStructure.Legend.SLab(1).CustomSize)
+    SetCheckAndPanelEnabled(CheckBoxSlot38, PanelSlot35, _dendroStructure.Legend.SLab(1).CustomSize)
 
-    SetSpinValue(GetSpinBoxSlot22, _dendroStructure.Legend.MarginInside(0))
+    SetSpinValue(SpinBoxSlot22, _dendroStructure.Legend.MarginInside(0))
 
-    SetSpinValue(GetSpinBoxSlot21, _dendroStructure.Legend.MarginInside(1))
+    SetSpinValue(SpinBoxSlot21, _dendroStructure.Legend.MarginInside(1))
 
-    SetSpinValue(GetSpinBoxSlot20, _dendroStructure.Legend.MarginInside(2))
+    SetSpinValue(SpinBoxSlot20, _dendroStructure.Legend.MarginInside(2))
 
-    SetSpinValue(GetSpinBoxSlot19, _dendroStructure.Legend.MarginInside(3))
+    SetSpinValue(SpinBoxSlot19, _dendroStructure.Legend.MarginInside(3))
 
-    SetSpinValue(GetSpinBoxSlot18, _dendroStructure.Legend.MarginInsideBetweenColumns)
+    SetSpinValue(SpinBoxSlot18, _dendroStructure.Legend.MarginInsideBetweenColumns)
 
-    SetSpinValue(GetSpinBoxSlot47, _dendroStructure.Legend.MarginInsideBetweenSymText)
+    SetSpinValue(SpinBoxSlot47, _dendroStructure.Legend.MarginInsideBetweenSymText)
 
-    SetSpinValue(GetSpinBox17, _dendroStructure.Legend.MarginBetweenRowSections)
+    SetSpinValue(SpinBox17, _dendroStructure.Legend.MarginBetweenRowSections)
 
     SetSpinValue(SpinLegendMarginLeft, _dendroStructure.Legend.Margin(0))
 
-    SetSpinValue(GetSpinBoxSlot10, _dendroStructure.Legend.Margin(1))
+    SetSpinValue(SpinBoxSlot10, _dendroStructure.Legend.Margin(1))
 
-    SetSpinValue(GetSpinBoxSlot13, _dendroStructure.Legend.Margin(2))
+    SetSpinValue(SpinBoxSlot13, _dendroStructure.Legend.Margin(2))
 
-    SetSpinValue(GetSpinBoxSlot16, _dendroStructure.Legend.Margin(3))
+    SetSpinValue(SpinBoxSlot16, _dendroStructure.Legend.Margin(3))
 
-    SetSpinValue(GetSpinBoxSlot1, _dendroStructure.Legend.SpacingAfter)
+    SetSpinValue(SpinBoxSlot1, _dendroStructure.Legend.SpacingAfter)
 
-    SetSpinValue(GetSpinBoxSlot3, _dendroStructure.Legend.SpacingBefore)
+    SetSpinValue(SpinBoxSlot3, _dendroStructure.Legend.SpacingBefore)
 
-    SetSpinValue(GetSpinBoxNcThird, _dendroStructure.Legend.ShiftV)
+    SetSpinValue(SpinBoxNcThird, _dendroStructure.Legend.ShiftV)
 
-    SetSpinValue(GetSpinBoxNcSecond, _dendroStructure.Legend.ShiftH)
+    SetSpinValue(SpinBoxNcSecond, _dendroStructure.Legend.ShiftH)
     ResetLayoutEmpty()
     ClearPendingStateEmpty()
     ApplyExtraSymbolLegend()
@@ -840,17 +840,17 @@ Partial Public NotInheritable Class DblDendroFrm
 
     SetCheckAndPanelEnabled(CheckBox4, Panel3, _dendroStructure.Axis(0).GridMinor.Active)
 
-    SetCheckAndPanelEnabled(CheckBox2, GetPanel132, _dendroStructure.GridLine1(1).Active)
+    SetCheckAndPanelEnabled(CheckBox2, Panel132, _dendroStructure.GridLine1(1).Active)
 
-    SetCheckAndPanelEnabled(CheckBox3, GetPanel12, _dendroStructure.GridLine2(1).Active)
+    SetCheckAndPanelEnabled(CheckBox3, panel12, _dendroStructure.GridLine2(1).Active)
 
-    SetCheckAndPanelEnabled(GetCheckBox09, GetPanel10, _dendroStructure.Axis(3).GridMajor.Active)
+    SetCheckAndPanelEnabled(CheckBox09, Panel10, _dendroStructure.Axis(3).GridMajor.Active)
 
     SetCheckAndPanelEnabled(CheckBox5, Panel4, _dendroStructure.Axis(3).GridMinor.Active)
 
-    SetCheckAndPanelEnabled(GetCheckBox08, GetPanel092, _dendroStructure.GridLine1(0).Active)
+    SetCheckAndPanelEnabled(CheckBox08, Panel092, _dendroStructure.GridLine1(0).Active)
 
-    SetCheckAndPanelEnabled(GetCheckBox102, GetPanel083, _dendroStructure.GridLine2(0).Active)
+    SetCheckAndPanelEnabled(CheckBox102, Panel083, _dendroStructure.GridLine2(0).Active)
 
     ApplyLineGroups(SplitButton2, _dendroStructure.Axis(0).GridMajor.Line)
 
@@ -858,20 +858,20 @@ Partial Public NotInheritable Class DblDendroFrm
 
     ApplyLineGroups(SplitButton1, _dendroStructure.GridLine1(1).Line)
 
-    ApplyLineGroups(GetSplitButton06, _dendroStructure.GridLine2(1).Line)
+    ApplyLineGroups(SplitButton06, _dendroStructure.GridLine2(1).Line)
 
-    ApplyLineGroups(GetSplitButton05, _dendroStructure.Axis(3).GridMajor.Line)
+    ApplyLineGroups(SplitButton05, _dendroStructure.Axis(3).GridMajor.Line)
 
     ApplyLineGroups(SplitButton4, _dendroStructure.Axis(3).GridMinor.Line)
 
-    ApplyLineGroups(GetSplitButton04, _dendroStructure.GridLine1(0).Line)
+    ApplyLineGroups(SplitButton04, _dendroStructure.GridLine1(0).Line)
 
-    ApplyLineGroups(GetSplitButton03, _dendroStructure.GridLine2(0).Line)
+    ApplyLineGroups(SplitButton03, _dendroStructure.GridLine2(0).Line)
 
     ' TogglePanelCollapse gets True only when PlotWidth is exactly 1.
     Dim SplitBtnBool1 As Boolean = (GlobalSettings.PlotWidth = 1)
 
-    ChartHelpers.TogglePanelCollapse(SplitBtnBool1, GetActionButton, GetCurvedPanel, GetHeaderPanel, GetContentSplitter)
+    ChartHelpers.TogglePanelCollapse(SplitBtnBool1, GetActionButton, CurvedPanel, HeaderPanel, GetContentSplitter)
 
     ' The expand icon is used only for PlotWidth 0; every other value gets the collapse icon.
     If GlobalSettings.PlotWidth = 0 Then

@@ -112,13 +112,13 @@ Partial Public Class DblDendroFrm
   Private Sub EnableNcButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
     Dim Btn As Button = GetActionButton()
     ChartHelpers.ApplyToggleButtonStyle(True, Btn)
-    SetActionButton(CType(Btn, ButtonNC))
+    ActionButton = CType(Btn, ButtonNC)
   End Sub
 
   Private Sub DisableNcButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
     Dim Btn As Button = GetActionButton()
     ChartHelpers.ApplyToggleButtonStyle(False, Btn)
-    SetActionButton(CType(Btn, ButtonNC))
+    ActionButton = CType(Btn, ButtonNC)
   End Sub
 
   Private Sub RefreshLayout_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
@@ -126,16 +126,16 @@ Partial Public Class DblDendroFrm
       ' Collapse is passed as true whenever PlotWidth is 0.
       Dim Collapse As Boolean = GlobalSettings.PlotWidth = 0
       Dim Btn As Button = GetActionButton()
-      Dim Curved As Panel = GetCurvedPanel()
-      Dim Header As Panel = GetHeaderPanel()
+      Dim Curved As Panel = CurvedPanel
+      Dim Header As Panel = HeaderPanel
       Dim SC As SplitContainer = GetContentSplitter()
       ' The helper works on the four controls, and each is written back through its setter. The
       ' casts throw if a getter returns another type.
       ChartHelpers.TogglePanelCollapse(Collapse, Btn, Curved, Header, SC)
-      SetContentSplitter(SC)
-      SetHeaderPanel(CType(Header, PanelNC))
-      SetCurvedPanel(CType(Curved, PanelCurvedNC))
-      SetActionButton(CType(Btn, ButtonNC))
+      ContentSplitter = SC
+      HeaderPanel = CType(Header, PanelLabelTop)
+      CurvedPanel = CType(Curved, PanelCurvedNC)
+      ActionButton = CType(Btn, ButtonNC)
 
     End If
   End Sub

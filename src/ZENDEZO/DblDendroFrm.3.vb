@@ -8,22 +8,11 @@ Partial Public NotInheritable Class DblDendroFrm
     ''' Nothing unhooks them all. A control added to the form without being assigned here gets none
     ''' of those handlers.
     ''' </summary>
-    Friend WithEvents _label5 As RenlevoControls.LabelNC
     ''' <summary>
     ''' Handles clauses bind by field name and by an event on the declared type. Renaming a field,
     ''' or retyping it to something without that event, breaks the build rather than silently
     ''' dropping the handler.
     ''' </summary>
-    Friend WithEvents _panel33 As RenlevoControls.PanelNC
-    Friend WithEvents _checkBox2 As RenlevoControls.CheckBoxNC
-    Friend WithEvents _checkBox3 As RenlevoControls.CheckBoxNC
-    Friend WithEvents _comboBoxNc6 As RenlevoControls.ComboBoxNC
-    Friend WithEvents _button1 As RenlevoControls.ButtonNC
-    Friend WithEvents _panel35 As RenlevoControls.PanelNC
-    Friend WithEvents _checkBox4 As RenlevoControls.CheckBoxNC
-    Friend WithEvents _checkBox5 As RenlevoControls.CheckBoxNC
-    Friend WithEvents _comboBoxNc7 As RenlevoControls.ComboBoxNC
-    Friend WithEvents _button10 As RenlevoControls.ButtonNC
     Friend WithEvents _comboLegend As RenlevoControls.ComboBoxNC
     Friend WithEvents _btnLegendFont As RenlevoControls.ButtonNC
     Friend WithEvents _btnTitleTop1Font As RenlevoControls.ButtonNC
@@ -45,13 +34,11 @@ Partial Public NotInheritable Class DblDendroFrm
     ''' </summary>
     Friend WithEvents _btnInteriorFill As RenlevoControls.SplitButton
     Friend WithEvents _btnBackgroundFill As RenlevoControls.SplitButton
-    Friend WithEvents _panelLabelVertHeatmap As RenlevoControls.PanelNC
     Friend WithEvents _btnFontLabelVarsHeatmap As RenlevoControls.ButtonNC
     Friend WithEvents _btnFontLabelRowsDendro As RenlevoControls.ButtonNC
     Friend WithEvents _checkLabelRowsHeatmap As RenlevoControls.CheckBoxNC
     Friend WithEvents _checkLabelVarsDendro As RenlevoControls.CheckBoxNC
     Friend WithEvents _checkLabelVarsHeatmap As RenlevoControls.CheckBoxNC
-    Friend WithEvents _panel50 As RenlevoControls.PanelNC
     Friend WithEvents _checkVarsUpperLine As RenlevoControls.CheckBoxNC
     Friend WithEvents _checkVarsLowerLine As RenlevoControls.CheckBoxNC
     Friend WithEvents _btnTickmarkVars As RenlevoControls.ButtonNC
@@ -64,7 +51,6 @@ Partial Public NotInheritable Class DblDendroFrm
     Friend WithEvents _tabPage5 As System.Windows.Forms.TabPage
     Friend WithEvents _tabButton11 As RenlevoControls.ButtonOrange
     Friend WithEvents _tabPanel5 As RenlevoControls.PanelLabelTop
-    Friend WithEvents _tabPage3 As System.Windows.Forms.TabPage
     Friend WithEvents _tabPanel3 As RenlevoControls.PanelLabelTop
     Friend WithEvents _checkTickmarksVars As RenlevoControls.CheckBoxNC
     Friend WithEvents _checkTickLabelVarsDendro As RenlevoControls.CheckBoxNC

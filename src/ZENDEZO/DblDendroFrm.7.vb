@@ -21,21 +21,21 @@ Partial Public NotInheritable Class DblDendroFrm
         'Display that wait a minute cursor
         Cursor.Current = Cursors.WaitCursor
 
-        GetOptionCheckBox().Checked = GlobalSettings.ShowLegend
+        OptionCheckBox.Checked = GlobalSettings.ShowLegend
         ' The button shows only under a Test licence.
         ButtonNc14.Visible = (GlobalSettings.CurrentProjectInfo.LicenseWhat = Licensing.myLicense.Test)
         Dim ShowChecked As Boolean = GlobalSettings.ShowLegend
-        Dim previewPicture As PictureBox = GetPreviewPictureBox()
+        Dim previewPicture As PictureBox = PreviewPictureBox
         ChartHelpers.ApplyPictureDisplayMode(ShowChecked, previewPicture, 0)
         ' DirectCast throws if the control is not a PictureBoxNC.
-        SetPreviewPictureBox(DirectCast(previewPicture, PictureBoxNC))
-        Dim detailPanel As Panel = GetDetailPanel()
-        Dim orangeButton As ButtonOrange = GetOrangeButton()
-        Dim exitMenuItem As ToolStripMenuItem = GetExitMenuItem()
+        PreviewPictureBox = DirectCast(previewPicture, PictureBoxNC)
+        Dim detailPanel As Panel = Me.DetailPanel
+        Dim orangeButton As ButtonOrange = Me.OrangeButton
+        Dim exitMenuItem As ToolStripMenuItem = Me.ExitMenuItem
         CurveFitting.AddVideoMenuItems(detailPanel, orangeButton, exitMenuItem)
-        SetExitMenuItem(exitMenuItem)
-        SetOrangeButton(orangeButton)
-        SetDetailPanel(DirectCast(detailPanel, PanelNC))
+        Me.ExitMenuItem = exitMenuItem
+        Me.OrangeButton = orangeButton
+        Me.DetailPanel = DirectCast(detailPanel, PanelNC)
 
         Text = StringTable.ReadString(149619)
         _dendroStructure.PlotSubType = DendroInput.SPL.PlotSubType
@@ -136,18 +136,18 @@ Partial Public NotInheritable Class DblDendroFrm
 
                 ImageFactory.AdjustFormHeight(Me, GetComboBox25().Height + 2)
 
-                Dim shapeHolder As ShapeContainer = GetShape08()
+                Dim shapeHolder As ShapeContainer = Shape08
                 ImageFactory.AddShape(shapeHolder)
-                SetShape08(shapeHolder)
-                shapeHolder = GetShape07()
+                Shape08 = shapeHolder
+                shapeHolder = Shape07
                 ImageFactory.AddShape(shapeHolder)
-                SetShape07(shapeHolder)
-                shapeHolder = GetShape06()
+                Shape07 = shapeHolder
+                shapeHolder = Shape06
                 ImageFactory.AddShape(shapeHolder)
-                SetShape06(shapeHolder)
-                shapeHolder = GetShape05()
+                Shape06 = shapeHolder
+                shapeHolder = Shape05
                 ImageFactory.AddShape(shapeHolder)
-                SetShape05(shapeHolder)
+                Shape05 = shapeHolder
             End If
 
         End If

@@ -20,34 +20,34 @@ Partial Public NotInheritable Class DblDendroFrm
             ' Select Case runs the first Case whose name matches. Every button handled here needs
             ' a distinct Name, because a later Case with an already matched name never runs.
             Select Case Element
-                Case GetButtonNc4().Name
+                Case ButtonNc4.Name
                     ' Each branch stores its own code in _dataCount before opening its editor.
                     ' Branches without an assignment leave the previous value in place, and the
                     ' Else branch resets it to 0.
                     _dataCount = 101
                     AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47473), _dendroStructure.Labs.Title1(2), _formType)
-                Case GetButtonNc6().Name
+                Case ButtonNC6.Name
                     _dataCount = 102
                     AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47510), _dendroStructure.Labs.Title2(2), _formType)
-                Case GetButtonNc5().Name
+                Case ButtonNc5.Name
                     _dataCount = 103
                     AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47547), _dendroStructure.Labs.Title1(3), _formType)
-                Case GetButtonNc3().Name
+                Case ButtonNc3.Name
                     _dataCount = 104
                     AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47590), _dendroStructure.Labs.Title2(3), _formType)
-                Case GetButtonNc23().Name
+                Case ButtonNc23.Name
                     _dataCount = 105
                     AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47633), _dendroStructure.Labs.Title1(0), _formType)
-                Case GetButtonNc21().Name
+                Case ButtonNc21.Name
                     _dataCount = 106
                     AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47672), _dendroStructure.Labs.Title2(0), _formType)
-                Case GetButtonNc19().Name
+                Case ButtonNc19.Name
                     _dataCount = 107
                     AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47711), _dendroStructure.Labs.Title1(1), _formType)
-                Case GetButtonNc17().Name
+                Case ButtonNc17.Name
                     _dataCount = 108
                     AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47752), _dendroStructure.Labs.Title2(1), _formType)
-                Case GetButtonNc2().Name
+                Case ButtonNC2.Name
                     _dataCount = 109
                     If _dendroStructure.PD.Orientation = 0 Then
                         x = 18
@@ -87,7 +87,7 @@ Partial Public NotInheritable Class DblDendroFrm
                             AxisHelper.EditTextLine(32, -1, StringTable.ReadString(149868), _dendroStructure.Parms.Layout(0, 0, 1, 2), _formType)
                             _dendroStructure.Axis(1).Label.CopyArraysFrom(_dendroStructure.Parms.Layout(0, 0, 1, 2))
                     End Select
-                Case GetButtonNc11().Name
+                Case ButtonNc11.Name
                     _dataCount = 110
                     If _dendroStructure.PD.Orientation = 0 Then
                         y = 18
@@ -122,7 +122,7 @@ Partial Public NotInheritable Class DblDendroFrm
                             AxisHelper.EditTextLine(40, 55, StringTable.ReadString(149960), _dendroStructure.Parms.Layout(0, 0, 0, 0), _formType)
                             _dendroStructure.Axis(0).Label.CopyArraysFrom(_dendroStructure.Parms.Layout(0, 0, 0, 0))
                     End Select
-                Case GetButtonNc1().Name
+                Case ButtonNC1.Name
                     _dataCount = 111
                     If _dendroStructure.PD.Orientation = 0 Then
                         z = 10
@@ -158,7 +158,7 @@ Partial Public NotInheritable Class DblDendroFrm
                             AxisHelper.EditTextLine(32, -1, StringTable.ReadString(149915), _dendroStructure.Parms.Layout(0, 1, 0, 2), _formType)
                             _dendroStructure.Axis(3).Label.CopyArraysFrom(_dendroStructure.Parms.Layout(0, 1, 0, 2))
                     End Select
-                Case GetButtonNc9().Name
+                Case ButtonNc9.Name
                     _dataCount = 112
                     If _dendroStructure.PD.Orientation = 0 Then
                         aa = 10
@@ -193,7 +193,7 @@ Partial Public NotInheritable Class DblDendroFrm
                     End Select
                 ' Same scheme with first index 1: reference labels are edited in Layout(1, ...)
                 ' and copied into the axis Ref.Label.
-                Case get_ButtonNc21().Name
+                Case ButtonNc21.Name
                     _dataCount = 119
                     af = 22
                     Select Case _dendroStructure.Parms.iLayOut
@@ -222,7 +222,7 @@ Partial Public NotInheritable Class DblDendroFrm
                             AxisHelper.EditTextLine(50, -1, StringTable.ReadString(150214), _dendroStructure.Parms.Layout(1, 0, 0, 0), _formType)
                             _dendroStructure.Axis(0).Ref.Label.CopyArraysFrom(_dendroStructure.Parms.Layout(1, 0, 0, 0))
                     End Select
-                Case get_ButtonNc20().Name
+                Case ButtonNc20.Name
                     _dataCount = 120
                     r = -1
                     Select Case _dendroStructure.Parms.iLayOut
@@ -251,7 +251,7 @@ Partial Public NotInheritable Class DblDendroFrm
                             AxisHelper.EditTextLine(52, r, StringTable.ReadString(150350), _dendroStructure.Parms.Layout(1, 0, 1, 2), _formType)
                             _dendroStructure.Axis(1).Ref.Label.CopyArraysFrom(_dendroStructure.Parms.Layout(1, 0, 1, 2))
                     End Select
-                Case GetButtonNc14().Name
+                Case ButtonNc14.Name
                     x = -1
                     _dataCount = 115
                     Select Case _dendroStructure.Parms.iLayOut
@@ -280,7 +280,7 @@ Partial Public NotInheritable Class DblDendroFrm
                             AxisHelper.EditTextLine(52, x, StringTable.ReadString(150350), _dendroStructure.Parms.Layout(1, 1, 0, 2), _formType)
                             _dendroStructure.Axis(3).Ref.Label.CopyArraysFrom(_dendroStructure.Parms.Layout(1, 1, 0, 2))
                     End Select
-                Case GetButtonNc7().Name
+                Case ButtonNc7.Name
                     _dataCount = 116
                     y = -1
                     Select Case _dendroStructure.Parms.iLayOut
@@ -309,172 +309,172 @@ Partial Public NotInheritable Class DblDendroFrm
                             AxisHelper.EditTextLine(50, y, StringTable.ReadString(150214), _dendroStructure.Parms.Layout(1, 1, 1, 0), _formType)
                             _dendroStructure.Axis(2).Ref.Label.CopyArraysFrom(_dendroStructure.Parms.Layout(1, 1, 1, 0))
                     End Select
-                Case GetButtonNc8().Name
+                Case ButtonNc8.Name
                     _dataCount = 117
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48201), _dendroStructure.Legend.Label, _formType)
-                Case GetButton04().Name
+                Case Button04.Name
                     _dataCount = 118
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48244), _dendroStructure.Legend.Label2, _formType)
-                Case GetButton14().Name
+                Case Button14.Name
                     _dataCount = 1
-                    Btn = GetButton14()
+                    Btn = Button14
                     AxisHelper.EditTextButton(Btn, _dendroStructure.Labs.Title1(2), StringTable.ReadString(48287), _formType)
                     ' This fetch, edit, store-back pattern writes Btn back through the setter. The
                     ' cast requires the control to be a ButtonNC, or InvalidCastException is
                     ' thrown.
-                    SetButton14(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButton18().Name
+                    Button14 = CType(Btn, RenlevoControls.ButtonNC)
+                Case Button18.Name
                     _dataCount = 2
-                    Btn = GetButton18()
+                    Btn = Button18
                     AxisHelper.EditTextButton(Btn, _dendroStructure.Labs.Title2(2), StringTable.ReadString(48354), _formType)
-                    SetButton18(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButton26().Name
+                    Button18 = CType(Btn, RenlevoControls.ButtonNC)
+                Case Button26.Name
                     _dataCount = 3
-                    Btn = GetButton26()
+                    Btn = Button26
                     AxisHelper.EditTextButton(Btn, _dendroStructure.Labs.Title1(3), StringTable.ReadString(48421), _formType)
-                    SetButton26(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButton17().Name
+                    Button26 = CType(Btn, RenlevoControls.ButtonNC)
+                Case Button17.Name
                     _dataCount = 4
-                    Btn = GetButton17()
+                    Btn = Button17
                     AxisHelper.EditTextButton(Btn, _dendroStructure.Labs.Title2(3), StringTable.ReadString(48494), _formType)
-                    SetButton172(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButtonNc24().Name
+                    Button172 = CType(Btn, RenlevoControls.ButtonNC)
+                Case ButtonNc24.Name
                     _dataCount = 5
-                    Btn = GetButtonNc24()
+                    Btn = ButtonNc24
                     AxisHelper.EditTextButton(Btn, _dendroStructure.Labs.Title1(0), StringTable.ReadString(48567), _formType)
-                    SetButtonNc24(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButtonNc22().Name
+                    ButtonNc24 = CType(Btn, RenlevoControls.ButtonNC)
+                Case ButtonNc22.Name
                     _dataCount = 6
-                    Btn = GetButtonNc22()
+                    Btn = ButtonNc22
                     AxisHelper.EditTextButton(Btn, _dendroStructure.Labs.Title2(0), StringTable.ReadString(48636), _formType)
-                    SetButtonNc22(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButtonNc20().Name
+                    ButtonNc22 = CType(Btn, RenlevoControls.ButtonNC)
+                Case ButtonNc20.Name
                     _dataCount = 7
-                    Btn = GetButtonNc20()
+                    Btn = ButtonNc20
                     AxisHelper.EditTextButton(Btn, _dendroStructure.Labs.Title1(1), StringTable.ReadString(48705), _formType)
-                    SetButtonNc20(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButtonNc18().Name
+                    ButtonNc20 = CType(Btn, RenlevoControls.ButtonNC)
+                Case ButtonNc18.Name
                     _dataCount = 8
-                    Btn = GetButtonNc18()
+                    Btn = ButtonNc18
                     AxisHelper.EditTextButton(Btn, _dendroStructure.Labs.Title2(1), StringTable.ReadString(48776), _formType)
-                    SetButtonNc18(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButton13().Name
+                    ButtonNc18 = CType(Btn, RenlevoControls.ButtonNC)
+                Case Button13.Name
                     _dataCount = 9
-                    Btn = GetButton13()
+                    Btn = Button13
                     AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.Label, StringTable.ReadString(48847), _formType)
-                    SetButton13(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButton06().Name
+                    Button13 = CType(Btn, RenlevoControls.ButtonNC)
+                Case Button06.Name
                     _dataCount = 34
-                    Btn = GetButton06()
+                    Btn = Button06
                     AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.Label2, StringTable.ReadString(48910), _formType)
-                    SetButton06(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButtonNc13().Name
+                    Button06 = CType(Btn, RenlevoControls.ButtonNC)
+                Case ButtonNc13.Name
                     _dataCount = 10
-                    Btn = GetButtonNc13()
+                    Btn = ButtonNc13
                     AxisHelper.EditTextButton(Btn, _dendroStructure.Axis(0).Ref.Label, StringTable.ReadString(150559), _formType)
-                    SetButtonNc13(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButton39().Name
+                    ButtonNc13 = CType(Btn, RenlevoControls.ButtonNC)
+                Case Button39.Name
                     _dataCount = 11
-                    Btn = GetButton39()
+                    Btn = Button39
                     AxisHelper.EditTextButton(Btn, _dendroStructure.Axis(1).Ref.Label, StringTable.ReadString(150676), _formType)
-                    SetButton392(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButton40().Name
+                    Button392 = CType(Btn, RenlevoControls.ButtonNC)
+                Case Button40.Name
                     _dataCount = 12
-                    Btn = GetButton40()
+                    Btn = Button40
                     AxisHelper.EditTextButton(Btn, _dendroStructure.Axis(2).Ref.Label, StringTable.ReadString(150789), _formType)
-                    SetButton40(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButtonNc15().Name
+                    Button40 = CType(Btn, RenlevoControls.ButtonNC)
+                Case ButtonNc15.Name
                     _dataCount = 13
-                    Btn = GetButtonNc15()
+                    Btn = ButtonNc15
                     AxisHelper.EditTextButton(Btn, _dendroStructure.Axis(3).Ref.Label, StringTable.ReadString(150892), _formType)
-                    SetButtonNc15(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButton302().Name
+                    ButtonNc15 = CType(Btn, RenlevoControls.ButtonNC)
+                Case Button302.Name
                     _dataCount = 14
-                    Btn = GetButton302()
+                    Btn = Button302
                     AxisHelper.EditTextButton(Btn, _dendroStructure.Axis(1).Label, StringTable.ReadString(150999), _formType)
-                    SetButton30(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButtonNc12().Name
+                    Button30 = CType(Btn, RenlevoControls.ButtonNC)
+                Case ButtonNc12.Name
                     _dataCount = 15
-                    Btn = GetButtonNc12()
+                    Btn = ButtonNc12
                     AxisHelper.EditTextButton(Btn, _dendroStructure.Axis(0).Label, StringTable.ReadString(151092), _formType)
-                    SetButtonNc12(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButton31().Name
+                    ButtonNc12 = CType(Btn, RenlevoControls.ButtonNC)
+                Case Button31.Name
                     _dataCount = 16
-                    Btn = GetButton31()
+                    Btn = Button31
                     AxisHelper.EditTextButton(Btn, _dendroStructure.Axis(3).Label, StringTable.ReadString(151189), _formType)
-                    SetButton312(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButtonNc10().Name
+                    Button312 = CType(Btn, RenlevoControls.ButtonNC)
+                Case ButtonNc10.Name
                     _dataCount = 17
-                    Btn = GetButtonNc10()
+                    Btn = ButtonNc10
                     AxisHelper.EditTextButton(Btn, _dendroStructure.Axis(2).Label, StringTable.ReadString(151276), _formType)
-                    SetButtonNc10(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButton622().Name
+                    ButtonNc10 = CType(Btn, RenlevoControls.ButtonNC)
+                Case Button622.Name
                     _dataCount = 18
-                    Btn = GetButton622()
+                    Btn = Button622
                     AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.GLab(0).TxT, StringTable.ReadString(49581), _formType)
-                    SetButton63(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButton72().Name
+                    Button63 = CType(Btn, RenlevoControls.ButtonNC)
+                Case Button72.Name
                     _dataCount = 19
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), _dendroStructure.Legend.GLab(0).TxT, _formType)
-                Case GetButton64().Name
+                Case Button64.Name
                     _dataCount = 20
                     ' List row r maps to GroupOrder(r + 1). Entry 0 (GLab(0)) is edited only by
                     ' its own two buttons. If SelectedIndex is -1, the lookup uses entry 0.
                     Dim GroupNum As Integer = _dendroStructure.Legend.GroupOrder(GetCheckedListBox21().SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & GroupNum.ToString() & StringTable.ReadString(49740), _dendroStructure.Legend.GLab(GroupNum).TxT, _formType)
-                Case GetGroupLabelButton().Name
+                Case GroupLabelButton.Name
                     _dataCount = 21
                     Dim GroupNum As Integer = _dendroStructure.Legend.GroupOrder(GetCheckedListBox21().SelectedIndex + 1)
-                    Btn = GetGroupLabelButton()
+                    Btn = GroupLabelButton
                     AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.GLab(GroupNum).TxT, StringTable.ReadString(49713) & GroupNum.ToString() & StringTable.ReadString(49767), _formType)
-                    SetGroupLabelButton(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButton2().Name
+                    GroupLabelButton = CType(Btn, RenlevoControls.ButtonNC)
+                Case Button2.Name
                     _dataCount = 26
-                    Btn = GetButton2()
+                    Btn = Button2
                     AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.VLab(0).TxT, StringTable.ReadString(49932), _formType)
-                    SetButton2(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButton6().Name
+                    Button2 = CType(Btn, RenlevoControls.ButtonNC)
+                Case Button6.Name
                     _dataCount = 27
                     ' List rows map through _vLabIndexMap to VLab indices, and row r reads entry r
                     ' + 1. VLab(0) has its own buttons.
                     Dim LabNum As Integer = _vLabIndexMap(GetCheckedListBox20().SelectedIndex + 1)
-                    Btn = GetButton6()
+                    Btn = Button6
                     AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.VLab(LabNum).TxT, StringTable.ReadString(50023) & LabNum.ToString() & StringTable.ReadString(49767), _formType)
-                    SetButton62(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButton1().Name
+                    Button62 = CType(Btn, RenlevoControls.ButtonNC)
+                Case Button1.Name
                     _dataCount = 28
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), _dendroStructure.Legend.VLab(0).TxT, _formType)
-                Case GetButton5().Name
+                Case Button5.Name
                     _dataCount = 29
                     Dim LabNum As Integer = _vLabIndexMap(GetCheckedListBox20().SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & LabNum.ToString() & StringTable.ReadString(49740), _dendroStructure.Legend.VLab(LabNum).TxT, _formType)
-                Case GetButton4().Name
+                Case Button4.Name
                     _dataCount = 30
-                    Btn = GetButton4()
+                    Btn = Button4
                     AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.SLab(0).TxT, StringTable.ReadString(50121), _formType)
-                    SetButton4(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButton8().Name
+                    Button4 = CType(Btn, RenlevoControls.ButtonNC)
+                Case Button8.Name
                     _dataCount = 31
                     ' List rows map through _rowClusterIds to SLab indices, and row r reads entry
                     ' r + 1. SLab(0) has its own buttons.
                     Dim SymNum As Integer = _rowClusterIds(GetCheckedListBox19().SelectedIndex + 1)
-                    Btn = GetButton8()
+                    Btn = Button8
                     AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.SLab(SymNum).TxT, StringTable.ReadString(50216) & SymNum.ToString() & StringTable.ReadString(49767), _formType)
-                    SetButton8(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButton3().Name
+                    Button8 = CType(Btn, RenlevoControls.ButtonNC)
+                Case Button3.Name
                     _dataCount = 32
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), _dendroStructure.Legend.SLab(0).TxT, _formType)
-                Case GetButton7().Name
+                Case Button7.Name
                     _dataCount = 33
                     Dim SymNum As Integer = _rowClusterIds(GetCheckedListBox19().SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & SymNum.ToString() & StringTable.ReadString(49740), _dendroStructure.Legend.SLab(SymNum).TxT, _formType)
-                Case GetButton312().Name
+                Case Button312.Name
                     _dataCount = 35
                     Dim GroupNum As Integer = _dendroStructure.Legend.GroupOrder(GetCheckedListBox21().SelectedIndex + 1)
-                    Btn = GetButton312()
+                    Btn = Button312
                     AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.GLab(GroupNum).Title, StringTable.ReadString(50322), _formType)
-                    SetButton31(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButton30().Name
+                    Button31 = CType(Btn, RenlevoControls.ButtonNC)
+                Case Button30.Name
                     _dataCount = 36
                     Dim GroupNum As Integer = _dendroStructure.Legend.GroupOrder(GetCheckedListBox21().SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & GroupNum.ToString() & StringTable.ReadString(50403), _dendroStructure.Legend.GLab(GroupNum).Title, _formType)
@@ -483,57 +483,57 @@ Partial Public NotInheritable Class DblDendroFrm
                     Dim LabNum As Integer = _vLabIndexMap(GetCheckedListBox20().SelectedIndex + 1)
                     Btn = GetButton34()
                     AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.VLab(LabNum).Title, StringTable.ReadString(50526), _formType)
-                    SetButton34(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButton33().Name
+                    Button34 = CType(Btn, RenlevoControls.ButtonNC)
+                Case Button33.Name
                     _dataCount = 40
                     Dim LabNum As Integer = _vLabIndexMap(GetCheckedListBox20().SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) & LabNum.ToString() & StringTable.ReadString(50403), _dendroStructure.Legend.VLab(LabNum).Title, _formType)
-                Case GetButton392().Name
+                Case Button392.Name
                     _dataCount = 41
                     Dim SymNum As Integer = _rowClusterIds(GetCheckedListBox19().SelectedIndex + 1)
                     Btn = GetButton34()
                     AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.SLab(SymNum).Title, StringTable.ReadString(50526), _formType)
-                    SetButton34(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButton38().Name
+                    Button34 = CType(Btn, RenlevoControls.ButtonNC)
+                Case Button38.Name
                     _dataCount = 42
                     Dim SymNum As Integer = _rowClusterIds(GetCheckedListBox19().SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & SymNum.ToString() & StringTable.ReadString(50403), _dendroStructure.Legend.SLab(SymNum).Title, _formType)
-                Case GetButton382().Name
+                Case Button382.Name
                     _dataCount = 201
-                    Btn = GetButton382()
+                    Btn = Button382
                     ' The sixth argument to EditTickmarks is 0 for axes 0 and 1 and 1 for axes 2
                     ' and 3.
                     AxisHelper.EditTickmarks(0, Btn, _dendroStructure.Axis(0).Line, _dendroStructure.Axis(0).TickMajor, StringTable.ReadString(151359), 0, _formType)
-                    SetButton38(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButtonNC3().Name
+                    Button38 = CType(Btn, RenlevoControls.ButtonNC)
+                Case ButtonNc3.Name
                     _dataCount = 202
-                    Btn = GetButtonNC3()
+                    Btn = ButtonNc3
                     AxisHelper.EditTickmarks(0, Btn, _dendroStructure.Axis(0).Line, _dendroStructure.Axis(0).TickMinor, StringTable.ReadString(87872), 0, _formType)
-                    SetButtonNC3(CType(Btn, RenlevoControls.ButtonNC))
-                Case get_Button1().Name
+                    ButtonNc3 = CType(Btn, RenlevoControls.ButtonNC)
+                Case Button1.Name
                     _dataCount = 203
-                    Btn = get_Button1()
+                    Btn = Button1
                     AxisHelper.EditTickmarks(0, Btn, _dendroStructure.Axis(1).Line, _dendroStructure.Axis(1).TickMajor, StringTable.ReadString(87943), 0, _formType)
-                    set_Button1(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButtonNC1().Name
+                    Button1 = CType(Btn, RenlevoControls.ButtonNC)
+                Case ButtonNC1.Name
                     _dataCount = 204
-                    Btn = GetButtonNC1()
+                    Btn = ButtonNC1
                     AxisHelper.EditTickmarks(0, Btn, _dendroStructure.Axis(1).Line, _dendroStructure.Axis(1).TickMinor, StringTable.ReadString(88014), 0, _formType)
-                    SetButtonNC1(CType(Btn, RenlevoControls.ButtonNC))
-                Case get_Button2().Name
+                    ButtonNC1 = CType(Btn, RenlevoControls.ButtonNC)
+                Case Button2.Name
                     _dataCount = 205
-                    Btn = get_Button2()
+                    Btn = Button2
                     AxisHelper.EditTickmarks(0, Btn, _dendroStructure.Axis(2).Line, _dendroStructure.Axis(2).TickMajor, StringTable.ReadString(88085), 1, _formType)
-                    set_Button2(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButtonNc16().Name
+                    Button2 = CType(Btn, RenlevoControls.ButtonNC)
+                Case ButtonNc16.Name
                     _dataCount = 207
-                    Btn = GetButtonNc16()
+                    Btn = ButtonNc16
                     AxisHelper.EditTickmarks(0, Btn, _dendroStructure.Axis(3).Line, _dendroStructure.Axis(3).TickMajor, StringTable.ReadString(151420), 1, _formType)
-                    SetButtonNc16(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButtonNC7().Name
+                    ButtonNc16 = CType(Btn, RenlevoControls.ButtonNC)
+                Case ButtonNc7.Name
                     _dataCount = 209
                     AxisHelper.EditNumberFormat(StringTable.ReadString(151471), _dendroStructure.Axis(3).Ref.Format, _formType)
-                Case GetButton05().Name
+                Case Button05.Name
                     _dataCount = 210
                     AxisHelper.EditNumberFormat(StringTable.ReadString(151526), _dendroStructure.Axis(0).Ref.Format, _formType)
                 Case GetButtonNC6().Name
@@ -548,49 +548,49 @@ Partial Public NotInheritable Class DblDendroFrm
                     AxisHelper.EditAxisRanges(_dendroStructure.Axis(0), _dendroStructure.Axis(1), _clusterCount, _minorAxis01Used, StringTable.ReadString(151670), _formType, False)
                 ' The Cancel and OK branches open the same dialog on Meta and differ only in the
                 ' code stored. Both still lead to a redraw.
-                Case GetCancelButton().Name
+                Case CancelButton.Name
                     _dataCount = 219
                     PlotFormFactory.ShowAxisExtendDialog(_dendroStructure.Meta, StringTable.ReadString(51528), _formType)
-                Case GetOkButton().Name
+                Case OkButton.Name
                     _dataCount = 220
                     PlotFormFactory.ShowAxisExtendDialog(_dendroStructure.Meta, StringTable.ReadString(51528), _formType)
-                Case GetButton16().Name
+                Case Button16.Name
                     _dataCount = 321
-                    Btn = GetButton16()
+                    Btn = Button16
                     ' Comments are addressed as list row + 1.
                     AxisHelper.EditTextButton(Btn, _dendroStructure.Labs.Comments(GetCheckedListBox25().SelectedIndex + 1), StringTable.ReadString(51897), _formType)
-                    SetButton17(CType(Btn, RenlevoControls.ButtonNC))
-                Case GetButton01().Name
+                    Button17 = CType(Btn, RenlevoControls.ButtonNC)
+                Case Button01.Name
                     _dataCount = 330
-                    Btn = GetButton01()
+                    Btn = Button01
                     AxisHelper.EditTextButton(Btn, _dendroStructure.GL.Title, StringTable.ReadString(151759), _formType)
-                    SetButton01(CType(Btn, RenlevoControls.ButtonNC))
-                Case get_ButtonNc36().Name
+                    Button01 = CType(Btn, RenlevoControls.ButtonNC)
+                Case ButtonNc36.Name
                     _dataCount = 331
-                    Btn = get_ButtonNc36()
+                    Btn = ButtonNc36
                     AxisHelper.EditTextButton(Btn, _dendroStructure.GL.Label, StringTable.ReadString(151846), _formType)
-                    set_ButtonNc36(CType(Btn, RenlevoControls.ButtonNC))
-                Case get_ButtonNc31().Name
+                    ButtonNc36 = CType(Btn, RenlevoControls.ButtonNC)
+                Case ButtonNc31.Name
                     _dataCount = 332
                     AxisHelper.EditNumberFormat(StringTable.ReadString(151933), _dendroStructure.GL.LabelFormat, _formType)
-                Case GetButtonNC5().Name
+                Case ButtonNc5.Name
                     _dataCount = 557
                     AxisHelper.ShowLineFormDialog(StringTable.ReadString(151988), _dendroStructure.Parms.ClusterLineRows.Line, _dendroStructure.Parms.ClusterLineRows.LineAddEnds, _formType)
-                Case GetButton03().Name
+                Case Button03.Name
                     _dataCount = 567
                     AxisHelper.ShowLineFormDialog(StringTable.ReadString(152065), _dendroStructure.Parms.ClusterLineVars.Line, _dendroStructure.Parms.ClusterLineVars.LineAddEnds, _formType)
-                Case GetButtonNC4().Name
+                Case ButtonNc4.Name
                     _dataCount = 560
                     ' The fill groups are built from the row cluster line, and the vars fill below
                     ' uses the vars cluster line. Each fill pairs with the cluster line of the
                     ' same direction.
                     AxisHelper.ShowFillDialog(StringTable.ReadString(152152), _dendroStructure.Parms.ClusterFillRows, True, StringTable.ReadString(152229) _
                         , Enums._SourceType.Lines, AxisHelper.ConvertToFillGroups(_dendroStructure.Parms.ClusterLineRows.Line), _formType, False)
-                Case GetButton02().Name
+                Case Button02.Name
                     _dataCount = 570
                     AxisHelper.ShowFillDialog(StringTable.ReadString(152260), _dendroStructure.Parms.ClusterFillVars, True, StringTable.ReadString(152229) _
                         , Enums._SourceType.Lines, AxisHelper.ConvertToFillGroups(_dendroStructure.Parms.ClusterLineVars.Line), _formType, False)
-                Case GetAddLineButton().Name
+                Case AddLineButton.Name
                     ' Count first, then grow: Line is sized so its upper bound equals NumLines.
                     ' The new entry copies the style of the previous last entry, so Line(NumLines
                     ' - 1) must exist.
@@ -642,7 +642,7 @@ Partial Public NotInheritable Class DblDendroFrm
                     ' added.
                     FillLineList(_dendroStructure.NumLines - 1)
                     FillLegendLabels(_dendroStructure.NumLines - 1)
-                Case GetBrowseButton().Name
+                Case BrowseButton.Name
                     Dim DelG As Integer = GetCheckedListBox23().SelectedIndex + 1
                     ' At least one line is always left, because the add branch clones
                     ' Line(NumLines - 1) as its template. Line and VLab are cut at the same index
@@ -653,7 +653,7 @@ Partial Public NotInheritable Class DblDendroFrm
                         FillLineList(_dendroStructure.NumLines - 1)
                         FillLegendLabels(_dendroStructure.NumLines - 1)
                     End If
-                Case GetButton12().Name
+                Case Button12.Name
                     ' A new comment copies the previous last comment. Its position, shift and
                     ' rotation are then reset only for its current LayType; values for other
                     ' layouts stay as copied.
@@ -672,7 +672,7 @@ Partial Public NotInheritable Class DblDendroFrm
                         .Text = StringTable.ReadString(54920) & _dendroStructure.Labs.NumComments.ToString()
                     End With
                     FillCommentList(_dendroStructure.Labs.NumComments - 1)
-                Case GetZoomOutButton().Name
+                Case ZoomOutButton.Name
                     Dim X1 As Integer = GetCheckedListBox25().SelectedIndex + 1
                     ' At least one comment always remains, because the add branch clones
                     ' Comments(NumComments - 1).
@@ -684,7 +684,7 @@ Partial Public NotInheritable Class DblDendroFrm
                     End If
                 ' NumGroups and NumRefs rise together. Group and Value are sized by NumGroups and
                 ' Ref by NumRefs, and the new group copies the previous last group.
-                Case GetButton342().Name
+                Case Button342.Name
                     Dim G1 As Integer = GetCheckedListBox24().SelectedIndex + 1
                     _dendroStructure.ExtraSymbols.NumGroups += 1
                     _dendroStructure.ExtraSymbols.NumRefs += 1
@@ -707,7 +707,7 @@ Partial Public NotInheritable Class DblDendroFrm
                 ' G counts the groups before removal, so G2 clamps the reselected row to the last
                 ' row that still exists afterward. For example, 3 groups with row 2 selected gives
                 ' G1 = 3 and G2 = 2.
-                Case GetZoomInButton().Name
+                Case ZoomInButton.Name
                     Dim G1 As Integer = GetCheckedListBox24().SelectedIndex + 1
                     Dim G As Integer = _dendroStructure.ExtraSymbols.NumGroups
                     Dim G2 As Integer = G1
@@ -728,7 +728,7 @@ Partial Public NotInheritable Class DblDendroFrm
                     End If
                 ' Moves the selected legend group one row up. No selection (0) or the top row (1)
                 ' cannot move, so Changed is cleared and no redraw starts.
-                Case GetRefreshButton().Name
+                Case RefreshButton.Name
                     Dim G0 As Integer = GetCheckedListBox21().SelectedIndex + 1
                     Select Case G0
                         Case 0, 1
@@ -743,7 +743,7 @@ Partial Public NotInheritable Class DblDendroFrm
                 ' Moves the selected legend group one row down. The last row (M = NumSyms) cannot
                 ' move, so Changed is cleared. Otherwise entries M and M + 1 are swapped and row
                 ' M, which now shows the moved group, is reselected.
-                Case GetApplyButton().Name
+                Case ApplyButton.Name
                     Dim N As Integer = _dendroStructure.NumSyms
                     Dim M As Integer = GetCheckedListBox21().SelectedIndex + 1
                     Select Case M
@@ -756,44 +756,44 @@ Partial Public NotInheritable Class DblDendroFrm
                 ' The entry-order list uses OrdNum 0 and 1, and the source-order list below uses 0
                 ' to 3. The list control is fetched, passed in, then stored back through its
                 ' setter.
-                Case GetExportButton().Name
+                Case ExportButton.Name
                     Dim OrdNum As Integer = 0 ' This group number from list.
                     Dim Current As Integer = _dendroStructure.Legend.NumEntryOrder ' Current items in list.
-                    Dim G As RenlevoControls.ListBoxNC = GetItemList()
+                    Dim G As RenlevoControls.ListBoxNC = ItemList
                     PlotRenderer3.ShiftSelectedItems(OrdNum, Current, _dendroStructure.Legend.EntryOrder, G, Changed)
-                    SetItemList(G)
-                Case GetPrintButton().Name
+                    ItemList = G
+                Case PrintButton.Name
                     Dim OrdNum As Integer = 1
                     Dim Current As Integer = _dendroStructure.Legend.NumEntryOrder
-                    Dim G As RenlevoControls.ListBoxNC = GetItemList()
+                    Dim G As RenlevoControls.ListBoxNC = ItemList
                     PlotRenderer3.ShiftSelectedItems(OrdNum, Current, _dendroStructure.Legend.EntryOrder, G, Changed)
-                    SetItemList(G)
-                Case GetCloseButton().Name
+                    ItemList = G
+                Case CloseButton.Name
                     Dim OrdNum As Integer = 0 ' This group number from list.
                     Dim Current As Integer = _dendroStructure.NumOrder ' Current items in list.
                     Dim G As RenlevoControls.ListBoxNC = GetSourceList()
                     PlotRenderer3.ShiftSelectedItems(OrdNum, Current, _dendroStructure.Order, G, Changed)
                     SetSourceList(G)
-                Case GetHelpButton().Name
+                Case HelpButton.Name
                     Dim OrdNum As Integer = 1
                     Dim Current As Integer = _dendroStructure.NumOrder
                     Dim G As RenlevoControls.ListBoxNC = GetSourceList()
                     PlotRenderer3.ShiftSelectedItems(OrdNum, Current, _dendroStructure.Order, G, Changed)
                     SetSourceList(G)
-                Case GetPreviousButton().Name
+                Case PreviousButton.Name
                     Dim OrdNum As Integer = 2
                     Dim Current As Integer = _dendroStructure.NumOrder
                     Dim G As RenlevoControls.ListBoxNC = GetSourceList()
                     PlotRenderer3.ShiftSelectedItems(OrdNum, Current, _dendroStructure.Order, G, Changed)
                     SetSourceList(G)
-                Case GetNextButton().Name
+                Case NextButton.Name
                     Dim OrdNum As Integer = 3
                     Dim Current As Integer = _dendroStructure.NumOrder
                     Dim G As RenlevoControls.ListBoxNC = GetSourceList()
                     PlotRenderer3.ShiftSelectedItems(OrdNum, Current, _dendroStructure.Order, G, Changed)
                     SetSourceList(G)
                 ' This only marks _exDirty; Changed stays set, so a redraw still starts.
-                Case GetCopyButton().Name
+                Case CopyButton.Name
                     _exDirty = 1
                 ' Unmatched buttons reset _dataCount to 0 and still trigger a redraw. The cast
                 ' throws if the sender is not a ButtonNC.
