@@ -135,58 +135,58 @@ Partial Public NotInheritable Class BarChartFrm
         If CType(d, RadioButton).Checked Then
             Select Case CType(d, RadioButton).Name
 
-                Case GetFirstRadioButton().Name
+                Case FirstRadioButton.Name
                     Chart.PlotData.Orientation = 1
                     ' Orientation must be set before ApplyOrientationLayout, which lays out the
                     ' chart for the new value.
                     Chart.ApplyOrientationLayout()
 
-                Case GetSecondRadioButton().Name
+                Case SecondRadioButton.Name
                     Chart.PlotData.Orientation = 0
                     Chart.ApplyOrientationLayout()
 
-                Case GetRadioButtonNC2().Name
+                Case RadioButtonNC2.Name
                     Chart.CustomExtendLine = Enums._YesNo.No
                     GetComboBoxNC1().Enabled = False
 
-                Case GetRadioButtonNC1().Name
+                Case RadioButtonNC1.Name
                     Chart.CustomExtendLine = Enums._YesNo.Yes
                     GetComboBoxNC1().Enabled = True
 
-                Case GetRadioButtonNC4().Name
+                Case RadioButtonNC4.Name
                     Chart.BarS.BarOrDot = Enums._BarOrDot.Bar
                     UpdateBarOrDotView()
                     ' Captions are applied after the view switch, so they follow the new bar or
                     ' dot mode.
                     ApplyLocalizedCaptions()
 
-                Case GetRadioButtonNC3().Name
+                Case RadioButtonNC3.Name
                     Chart.BarS.BarOrDot = Enums._BarOrDot.Dot
                     UpdateBarOrDotView()
                     ApplyLocalizedCaptions()
 
-                Case GetRadioButton106().Name
+                Case RadioButton106.Name
                     Chart.AxisLimits.Custom = 0
                     ' The Custom and automatic choices both reset _columnIndexA to 1. Only
                     ' Panel092's enabled state differs between them.
                     _columnIndexA = 1
-                    GetPanel092().Enabled = False
+                    Panel092.Enabled = False
 
-                Case GetRadioButton104().Name
+                Case RadioButton104.Name
                     Chart.AxisLimits.Custom = 1
                     _columnIndexA = 1
-                    GetPanel092().Enabled = True
+                    Panel092.Enabled = True
 
-                Case GetLineRadio().Name
+                Case LineRadio.Name
                     Chart.BarS.Stack = 0
                     GetChartPanel2().Enabled = True
 
-                Case GetPieRadio().Name
+                Case PieRadio.Name
                     Chart.BarS.Stack = 1
                     GetChartPanel2().Enabled = True
 
                 ' Stack codes 0 and 1 enable ChartPanel2, and code 2 disables it.
-                Case GetBarRadio().Name
+                Case BarRadio.Name
                     Chart.BarS.Stack = 2
                     GetChartPanel2().Enabled = False
 
@@ -209,61 +209,61 @@ Partial Public NotInheritable Class BarChartFrm
         ' Any ComboBox routed here ends in a redraw, even one that matches no case.
         Select Case CType(d, ComboBox).Name
 
-            Case GetComboBox15().Name
+            Case ComboBox15.Name
                 ' SelectedIndex is stored as the setting code, so the item order in each combo
                 ' defines the codes. If nothing is selected, -1 is stored.
-                Chart.Legend.VLabColorSource = GetComboBox15().SelectedIndex
+                Chart.Legend.VLabColorSource = ComboBox15.SelectedIndex
 
-            Case GetComboBox34().Name
-                Chart.Legend.VLabWidthSource = GetComboBox34().SelectedIndex
+            Case ComboBox34.Name
+                Chart.Legend.VLabWidthSource = ComboBox34.SelectedIndex
                 ' Panel28 is usable only when the width source is not 0.
                 If Chart.Legend.VLabWidthSource = 0 Then
-                    GetPanel28().Enabled = False
+                    Panel28.Enabled = False
                 Else
-                    GetPanel28().Enabled = True
+                    Panel28.Enabled = True
                 End If
 
             Case GetComboBox21().Name
                 Chart.Legend.SLabColorSource = GetComboBox21().SelectedIndex
 
-            Case GetPrinterComboBox().Name
-                Chart.Legend.ActiveOnlyIfMultiGroups = GetPrinterComboBox().SelectedIndex
+            Case PrinterComboBox.Name
+                Chart.Legend.ActiveOnlyIfMultiGroups = PrinterComboBox.SelectedIndex
 
-            Case GetComboBox064().Name
-                Chart.Legend.EntryDirection = GetComboBox064().SelectedIndex
+            Case ComboBox064.Name
+                Chart.Legend.EntryDirection = ComboBox064.SelectedIndex
 
-            Case GetComboBox058().Name
-                Chart.Legend.NumColumns = GetComboBox058().SelectedIndex
+            Case ComboBox058.Name
+                Chart.Legend.NumColumns = ComboBox058.SelectedIndex
 
             Case GetComboBox07().Name
                 Chart.Legend.GLabColorSource = GetComboBox07().SelectedIndex
 
-            Case GetComboBox024().Name
-                Chart.Legend.GLabUseActualSymSize = GetComboBox024().SelectedIndex
+            Case ComboBox024.Name
+                Chart.Legend.GLabUseActualSymSize = ComboBox024.SelectedIndex
 
             Case GetComboBox028().Name
                 Chart.Legend.GLabSymDisplayType = GetComboBox028().SelectedIndex
 
-            Case GetComboBox044().Name
-                Chart.Legend.SLabUseActualSymSize = GetComboBox044().SelectedIndex
+            Case ComboBox044.Name
+                Chart.Legend.SLabUseActualSymSize = ComboBox044.SelectedIndex
 
-            Case GetComboBox040().Name
-                Chart.Legend.SLabDisplayAsSquares = GetComboBox040().SelectedIndex
+            Case ComboBox040.Name
+                Chart.Legend.SLabDisplayAsSquares = ComboBox040.SelectedIndex
 
-            Case GetComboBox0202().Name
-                Chart.Legend.VertSpacingType = GetComboBox0202().SelectedIndex
+            Case ComboBox0202.Name
+                Chart.Legend.VertSpacingType = ComboBox0202.SelectedIndex
 
-            Case GetComboBoxNC2().Name
-                Chart.DataLabelPosition = GetComboBoxNC2().SelectedIndex
+            Case ComboBoxNC2.Name
+                Chart.DataLabelPosition = ComboBoxNC2.SelectedIndex
 
-            Case GetComboBoxNc82().Name
+            Case ComboBoxNc82.Name
                 ' Both axes always share the log base. Axis 0 takes the choice and axis 1 copies
                 ' it.
-                Chart.Axis(0).LogBaseId = GetComboBoxNc82().SelectedIndex
+                Chart.Axis(0).LogBaseId = ComboBoxNc82.SelectedIndex
                 Chart.Axis(1).LogBaseId = Chart.Axis(0).LogBaseId
 
-            Case GetComboBoxNc84().Name
-                Chart.Axis(0).LogFormat = GetComboBoxNc84().SelectedIndex
+            Case ComboBoxNc84.Name
+                Chart.Axis(0).LogFormat = ComboBoxNc84.SelectedIndex
                 Chart.Axis(1).LogFormat = Chart.Axis(0).LogFormat
 
             Case GetComboBoxNc76().Name

@@ -124,84 +124,84 @@ Namespace ZENDEZO
 
             ' The sender is matched by control Name. The first branch whose name matches wins, so
             ' the names must be distinct. An unmatched sender only triggers the redraw.
-            If ControlString = DirectCast(GetSplitButton058(), Control).Name Then
-                Target = GetSplitButton058()
+            If ControlString = DirectCast(SplitButton058, Control).Name Then
+                Target = SplitButton058
                 PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.PlotData.BackgroundFrame)
-                SetSplitButton059(Target)
-            ElseIf ControlString = DirectCast(GetSplitButton2(), Control).Name Then
-                Target = GetSplitButton2()
+                SplitButton059 = Target
+            ElseIf ControlString = DirectCast(SplitButton2, Control).Name Then
+                Target = SplitButton2
                 PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.Axis(0).Line)
-                SetSplitButton22(Target)
-            ElseIf ControlString = DirectCast(GetSplitButton4(), Control).Name Then
-                Target = GetSplitButton4()
+                SplitButton22 = Target
+            ElseIf ControlString = DirectCast(SplitButton4, Control).Name Then
+                Target = SplitButton4
                 PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.Axis(1).Line)
-                SetSplitButton4(Target)
-            ElseIf ControlString = DirectCast(GetSplitButton5(), Control).Name Then
-                Target = GetSplitButton5()
+                SplitButton4 = Target
+            ElseIf ControlString = DirectCast(SplitButton5, Control).Name Then
+                Target = SplitButton5
                 PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.Axis(2).Line)
-                SetSplitButton5(Target)
-            ElseIf ControlString = DirectCast(GetSplitButton3(), Control).Name Then
-                Target = GetSplitButton3()
+                SplitButton5 = Target
+            ElseIf ControlString = DirectCast(SplitButton3, Control).Name Then
+                Target = SplitButton3
                 PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.Axis(3).Line)
-                SetSplitButton3(Target)
+                SplitButton3 = Target
             ElseIf ControlString = DirectCast(GetSplitButton14(), Control).Name Then
                 Target = GetSplitButton14()
                 PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.BarS.ConnectBetweenMeans.Line)
-                SetSplitButton12(Target)
-            ElseIf ControlString = DirectCast(GetSplitButton13(), Control).Name Then
-                Target = GetSplitButton13()
+                SplitButton12 = Target
+            ElseIf ControlString = DirectCast(SplitButton13, Control).Name Then
+                Target = SplitButton13
                 PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.Legend.Frame)
-                SetSplitButton14(Target)
-            ElseIf ControlString = DirectCast(GetSplitButton032(), Control).Name Then
-                Target = GetSplitButton032()
+                SplitButton14 = Target
+            ElseIf ControlString = DirectCast(SplitButton032, Control).Name Then
+                Target = SplitButton032
                 PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.Axis(0).GridMajor.Line)
-                SetSplitButton033(Target)
+                SplitButton033 = Target
                 ' The major grid of axis 1 always follows axis 0. It gets a Clone, not the same
                 ' object, so later edits to one do not reach the other.
                 Chart.Axis(1).GridMajor.Line = CType(Chart.Axis(0).GridMajor.Line.Clone, LineGroupsStructure)
-            ElseIf ControlString = DirectCast(GetSplitButton030(), Control).Name Then
-                Target = GetSplitButton030()
+            ElseIf ControlString = DirectCast(SplitButton030, Control).Name Then
+                Target = SplitButton030
                 PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.Axis(0).GridMinor.Line)
-                SetSplitButton031(Target)
+                SplitButton031 = Target
                 Chart.Axis(1).GridMinor.Line = CType(Chart.Axis(0).GridMinor.Line.Clone, LineGroupsStructure)
-            ElseIf ControlString = DirectCast(GetSplitButton004(), Control).Name Then
-                Target = GetSplitButton004()
+            ElseIf ControlString = DirectCast(SplitButton004, Control).Name Then
+                Target = SplitButton004
                 PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.Axis(3).GridMajor.Line)
-                SetSplitButton005(Target)
+                SplitButton005 = Target
                 ' Here the copy runs from axis 3 to axis 2, the opposite index order from the axis
                 ' 0 to 1 branches above.
                 Chart.Axis(2).GridMajor.Line = CType(Chart.Axis(3).GridMajor.Line.Clone, LineGroupsStructure)
-            ElseIf ControlString = DirectCast(GetSplitButton002(), Control).Name Then
-                Target = GetSplitButton002()
+            ElseIf ControlString = DirectCast(SplitButton002, Control).Name Then
+                Target = SplitButton002
                 PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.Axis(3).GridMinor.Line)
-                SetSplitButton003(Target)
+                SplitButton003 = Target
                 Chart.Axis(2).GridMinor.Line = CType(Chart.Axis(3).GridMinor.Line.Clone, LineGroupsStructure)
-            ElseIf ControlString = DirectCast(GetSplitButton24(), Control).Name Then
-                Target = GetSplitButton24()
+            ElseIf ControlString = DirectCast(SplitButton24, Control).Name Then
+                Target = SplitButton24
                 PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.BarExtendLine.Line)
-                SetSplitButton2(Target)
-            ElseIf ControlString = DirectCast(GetSplitButton046(), Control).Name Then
-                Target = GetSplitButton046()
+                SplitButton2 = Target
+            ElseIf ControlString = DirectCast(SplitButton046, Control).Name Then
+                Target = SplitButton046
                 PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.GridLine1(1).Line)
-                SetSplitButton047(Target)
-            ElseIf ControlString = DirectCast(GetSplitButton036(), Control).Name Then
-                Target = GetSplitButton036()
+                SplitButton047 = Target
+            ElseIf ControlString = DirectCast(SplitButton036, Control).Name Then
+                Target = SplitButton036
                 PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.GridLine2(1).Line)
-                SetSplitButton037(Target)
-            ElseIf ControlString = DirectCast(GetSplitButton018(), Control).Name Then
-                Target = GetSplitButton018()
+                SplitButton037 = Target
+            ElseIf ControlString = DirectCast(SplitButton018, Control).Name Then
+                Target = SplitButton018
                 PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.GridLine1(0).Line)
-                SetSplitButton019(Target)
-            ElseIf ControlString = DirectCast(GetSplitButton012(), Control).Name Then
-                Target = GetSplitButton012()
+                SplitButton019 = Target
+            ElseIf ControlString = DirectCast(SplitButton012, Control).Name Then
+                Target = SplitButton012
                 PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.GridLine2(0).Line)
-                SetSplitButton013(Target)
+                SplitButton013 = Target
             ElseIf ControlString = DirectCast(GetSplitButton1(), Control).Name Then
                 Target = GetSplitButton1()
                 ' The line edited is the one selected in the checked list box, shifted by one:
                 ' selection 0 edits Chart.Line(1).
                 PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.Line(GetCheckedListBox098().SelectedIndex + 1).Line)
-                SetSplitButton13(Target)
+                SplitButton13 = Target
             End If
             ' Runs after every branch, so the chart is redrawn even when no button matched.
             StartRedraw()

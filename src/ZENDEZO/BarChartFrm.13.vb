@@ -26,24 +26,24 @@ Partial Public NotInheritable Class BarChartFrm
                 GetPanel12().Enabled = True
             End If
             If .CustomFont = 0 Then
-                GetCheckBox23().Checked = False
+                CheckBox23.Checked = False
             Else
-                GetCheckBox23().Checked = True
+                CheckBox23.Checked = True
             End If
             If .CustomLabel = 0 Then
-                GetCheckBox1().Checked = False
+                CheckBox1.Checked = False
             Else
-                GetCheckBox1().Checked = True
+                CheckBox1.Checked = True
             End If
             If .CustomLayout = 0 Then
-                GetCheckBox32().Checked = False
+                CheckBox32.Checked = False
             Else
-                GetCheckBox32().Checked = True
+                CheckBox32.Checked = True
             End If
             If .CustomTitle = 0 Then
-                GetCheckBoxNc2().Checked = False
+                CheckBoxNC2.Checked = False
             Else
-                GetCheckBoxNc2().Checked = True
+                CheckBoxNC2.Checked = True
             End If
             If .CustomSize = 0 Then
                 GetCheckBox032().Checked = False
@@ -51,14 +51,14 @@ Partial Public NotInheritable Class BarChartFrm
                 GetCheckBox032().Checked = True
             End If
             If .NewColumn = 0 Then
-                GetCheckBox066().Checked = False
+                CheckBox066.Checked = False
             Else
-                GetCheckBox066().Checked = True
+                CheckBox066.Checked = True
             End If
             If .ShowVertSpace = 0 Then
-                GetCheckBox086().Checked = False
+                CheckBox086.Checked = False
             Else
-                GetCheckBox086().Checked = True
+                CheckBox086.Checked = True
             End If
             GetTextBox10().Text = .TxT.Text
             GetTextBox108().Text = .Title.Text
@@ -88,7 +88,7 @@ Partial Public NotInheritable Class BarChartFrm
             ' The preview is drawn into the button fetched here, and SetSplitButton13 then stores
             ' that button back.
             PlotRenderer3.DrawLinePreview(0, LineButton, .Line)
-            SetSplitButton13(LineButton)
+            SplitButton13 = LineButton
         End With
         FillVLabelList(Chart.NumLines - 1)
         DisableFirstOption()
@@ -139,39 +139,39 @@ Partial Public NotInheritable Class BarChartFrm
                 GetPanelNC7().Enabled = True
             End If
             If .CustomFont = 0 Then
-                GetCheckBoxNC9().Checked = False
+                CheckBoxNC9.Checked = False
             Else
-                GetCheckBoxNC9().Checked = True
+                CheckBoxNC9.Checked = True
             End If
             If .CustomLayout = 0 Then
-                GetCheckBoxNC8().Checked = False
+                CheckBoxNC8.Checked = False
             Else
-                GetCheckBoxNC8().Checked = True
+                CheckBoxNC8.Checked = True
             End If
             If .CustomTitle = 0 Then
-                GetCheckBoxNC3().Checked = False
+                CheckBoxNC3.Checked = False
             Else
-                GetCheckBoxNC3().Checked = True
+                CheckBoxNC3.Checked = True
             End If
             If .CustomWidth = 0 Then
-                GetCheckBoxNC7().Checked = False
+                CheckBoxNC7.Checked = False
             Else
-                GetCheckBoxNC7().Checked = True
+                CheckBoxNC7.Checked = True
             End If
             If .CustomLength = 0 Then
-                GetCheckBoxNC6().Checked = False
+                CheckBoxNC6.Checked = False
             Else
-                GetCheckBoxNC6().Checked = True
+                CheckBoxNC6.Checked = True
             End If
             If .NewColumn = 0 Then
-                GetCheckBoxNC5().Checked = False
+                CheckBoxNC5.Checked = False
             Else
-                GetCheckBoxNC5().Checked = True
+                CheckBoxNC5.Checked = True
             End If
             If .ShowVertSpace = 0 Then
-                GetCheckBoxNC4().Checked = False
+                CheckBoxNC4.Checked = False
             Else
-                GetCheckBoxNC4().Checked = True
+                CheckBoxNC4.Checked = True
             End If
             GetTextBoxNC2().Text = .TxT.Text
             GetTextBoxNC1().Text = .Title.Text
@@ -200,24 +200,24 @@ Partial Public NotInheritable Class BarChartFrm
                 GetPanelNC10().Enabled = True
             End If
             If .CustomFont = 0 Then
-                GetCheckBoxControl26().Checked = False
+                CheckBoxControl26.Checked = False
             Else
-                GetCheckBoxControl26().Checked = True
+                CheckBoxControl26.Checked = True
             End If
             If .CustomLayout = 0 Then
-                GetCheckBoxControl24().Checked = False
+                CheckBoxControl24.Checked = False
             Else
-                GetCheckBoxControl24().Checked = True
+                CheckBoxControl24.Checked = True
             End If
             If .CustomTitle = 0 Then
-                GetCheckBoxControl6().Checked = False
+                CheckBoxControl6.Checked = False
             Else
-                GetCheckBoxControl6().Checked = True
+                CheckBoxControl6.Checked = True
             End If
             If .CustomSize = 0 Then
-                GetCheckBoxControl18().Checked = False
+                CheckBoxControl18.Checked = False
             Else
-                GetCheckBoxControl18().Checked = True
+                CheckBoxControl18.Checked = True
             End If
             GetTextBoxControl20().Text = .TxT.Text
             GetTextBoxControl4().Text = .Title.Text
@@ -230,14 +230,14 @@ Partial Public NotInheritable Class BarChartFrm
                 GetSpinBoxControl14().Value = .SymbolSize
             End If
             If .NewColumn = 0 Then
-                GetCheckBoxControl10().Checked = False
+                CheckBoxControl10.Checked = False
             Else
-                GetCheckBoxControl10().Checked = True
+                CheckBoxControl10.Checked = True
             End If
             If .ShowVertSpace = 0 Then
-                GetCheckBoxControl8().Checked = False
+                CheckBoxControl8.Checked = False
             Else
-                GetCheckBoxControl8().Checked = True
+                CheckBoxControl8.Checked = True
             End If
             GetSpinBoxNC4().Value = .VerticalSpace
             If Not _flagA Then
@@ -259,7 +259,7 @@ Partial Public NotInheritable Class BarChartFrm
             GetTextBox9().Text = .LocationX
             GetTextBox8().Text = .LocationY
             ' The symbol is drawn into the button's existing Image.
-            PlotFormFactory.DrawSymbolImage(3, Chart.ExtraSymbols.Group(Lab), GetSplitButton22().Image)
+            PlotFormFactory.DrawSymbolImage(3, Chart.ExtraSymbols.Group(Lab), SplitButton22.Image)
         End With
     End Sub
 
@@ -267,10 +267,10 @@ Partial Public NotInheritable Class BarChartFrm
         ' Renders from clones of both arguments, not from the arguments themselves.
         Dim DTA As BarChartRenderer.BarChartStructure = CType(e.Argument(0), BarChartRenderer.BarChartStructure).Clone()
         Dim DTA2 As LegendDrawing.BoxPlotInStructure = CType(e.Argument(1), LegendDrawing.BoxPlotInStructure).Clone()
-        Dim Worker As BackgroundWorker = GetRenderWorker()
+        Dim Worker As BackgroundWorker = RenderWorker
         ' The worker is passed to Render and then stored back with SetRenderWorker.
         BarChartRenderer.Render(DTA2, DTA, Worker)
-        SetRenderWorker(Worker)
+        RenderWorker = Worker
     End Sub
 
     Private Sub OnChartBuildCompleted(ByVal d As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
@@ -280,9 +280,9 @@ Partial Public NotInheritable Class BarChartFrm
                 ' No image is loaded while the form is minimized or not yet loaded. The render
                 ' still counts in _controlCount.
                 If Not Me.WindowState = FormWindowState.Minimized Then
-                    Dim LogoBox As PictureBox = GetLogoPictureBox()
+                    Dim LogoBox As PictureBox = LogoPictureBox
                     ChartHelpers.LoadImageFile(BoxPlot.SPL.MetaFileName, LogoBox) 'this is at end after gif created
-                    SetLogoPictureBox(CType(LogoBox, PictureBoxNC))
+                    LogoPictureBox = CType(LogoBox, PictureBoxNC)
                 End If
             End If
             _controlCount += 1
@@ -308,26 +308,26 @@ Partial Public NotInheritable Class BarChartFrm
     Private Sub ApplyLocalizedCaptions()
         ' Get the label list for the current setting of NumFactors.
         If Chart.NumFactors = 1 Then
-            GetTabPage2().Text = StringTable.ReadString(26756)
-            GetHeadingUnderline32().LabelText = StringTable.ReadString(31207)
-            GetHeadingUnderline05().LabelText = StringTable.ReadString(30546)
-            GetCheckBox036().Text = StringTable.ReadString(31164)
+            TabPage2.Text = StringTable.ReadString(26756)
+            HeadingUnderline32.LabelText = StringTable.ReadString(31207)
+            HeadingUnderline05.LabelText = StringTable.ReadString(30546)
+            CheckBox036.Text = StringTable.ReadString(31164)
         Else
-            GetTabPage2().Text = StringTable.ReadString(89439)
-            GetHeadingUnderline32().LabelText = StringTable.ReadString(79352)
-            GetHeadingUnderline05().LabelText = StringTable.ReadString(79383)
-            GetCheckBox036().Text = StringTable.ReadString(85256)
+            TabPage2.Text = StringTable.ReadString(89439)
+            HeadingUnderline32.LabelText = StringTable.ReadString(79352)
+            HeadingUnderline05.LabelText = StringTable.ReadString(79383)
+            CheckBox036.Text = StringTable.ReadString(85256)
         End If
-        GetLabel026().Text = StringTable.ReadString(30511)
-        GetLabel030().Text = StringTable.ReadString(30708)
-        GetLabel03().Text = StringTable.ReadString(30206)
+        Label026.Text = StringTable.ReadString(30511)
+        Label030.Text = StringTable.ReadString(30708)
+        Label03.Text = StringTable.ReadString(30206)
         GetCheckBox032().Text = StringTable.ReadString(29476)
 
         Dim Combo As ComboBoxNC = GetComboBox028()
         ' Each combo is fetched, filled and selected from the current chart setting, then stored
         ' back through its setter.
         SetComboSelection(Combo, StringTable.ReadString(60753), Chart.Legend.GLabSymDisplayType)
-        SetComboBox029(Combo)
+        ComboBox029 = Combo
 
         ' Only Bar and Dot are handled. Any other BarOrDot value leaves both color-source combos
         ' unchanged.
@@ -335,17 +335,17 @@ Partial Public NotInheritable Class BarChartFrm
             Case Enums._BarOrDot.Bar
                 Combo = GetComboBox07()
                 SetComboSelection(Combo, StringTable.ReadString(89458), Chart.Legend.GLabColorSource)
-                SetComboBox07(Combo)
+                ComboBox07 = Combo
                 Combo = GetComboBox21()
                 SetComboSelection(Combo, StringTable.ReadString(89485), Chart.Legend.SLabColorSource)
-                SetComboBox21(Combo)
+                ComboBox21 = Combo
             Case Enums._BarOrDot.Dot
                 Combo = GetComboBox07()
                 SetComboSelection(Combo, StringTable.ReadString(89536), Chart.Legend.GLabColorSource)
-                SetComboBox07(Combo)
+                ComboBox07 = Combo
                 Combo = GetComboBox21()
                 SetComboSelection(Combo, StringTable.ReadString(60539), Chart.Legend.SLabColorSource)
-                SetComboBox21(Combo)
+                ComboBox21 = Combo
 
         End Select
     End Sub

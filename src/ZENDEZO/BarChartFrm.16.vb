@@ -13,11 +13,11 @@ Partial Public NotInheritable Class BarChartFrm
 		GetPanelNC6().Left = GetPanelNC5().Left
 		Select Case Chart.BarS.BarOrDot
 			Case Enums._BarOrDot.Bar
-				GetFirstHeadingUnderline().LabelText = StringTable.GetString(66896)
+				FirstHeadingUnderline.LabelText = StringTable.GetString(66896)
 				GetPanelNC6().Visible = False
 				GetPanelNC5().Visible = True
 			Case Enums._BarOrDot.Dot
-				GetFirstHeadingUnderline().LabelText = StringTable.GetString(9382)
+				FirstHeadingUnderline.LabelText = StringTable.GetString(9382)
 				GetPanelNC5().Visible = False
 				GetPanelNC6().Visible = True
 		End Select
@@ -37,45 +37,45 @@ Partial Public NotInheritable Class BarChartFrm
 		End Select
 
 		If Chart.NumFactors = 1 Then
-			GetSecondLabel().Visible = False
-			GetSixthLabel().Visible = False
+			SecondLabel.Visible = False
+			SixthLabel.Visible = False
 			GetSecondSpinBox().Visible = False
-			GetOutlineCheckBox().Visible = False
-			GetFifthCheckBox().Visible = False
-			GetFifthButton().Visible = False
+			OutlineCheckBox.Visible = False
+			FifthCheckBox.Visible = False
+			FifthButton.Visible = False
 			' With one factor the third spin box row is hidden, so the panel shrinks by that
 			' control's height plus a spacing of ImageFactory.Get(10).
-			GetSeventhPanel().Height -= (GetThirdSpinBox().Height + ImageFactory.Get(10))
+			SeventhPanel.Height -= (GetThirdSpinBox().Height + ImageFactory.Get(10))
 			GetButtonNC2().Visible = False
 			GetSplitButton14().Visible = True
-			GetFirstLabel().Visible = False
+			FirstLabel.Visible = False
 			GetThirdSpinBox().Visible = False
-			GetGridPanel().Visible = False
+			GridPanel.Visible = False
 		Else
-			GetSecondLabel().Visible = True
-			GetSixthLabel().Visible = True
+			SecondLabel.Visible = True
+			SixthLabel.Visible = True
 			GetSecondSpinBox().Visible = True
-			GetOutlineCheckBox().Visible = True
-			GetFifthCheckBox().Visible = True
-			GetFifthButton().Visible = True
+			OutlineCheckBox.Visible = True
+			FifthCheckBox.Visible = True
+			FifthButton.Visible = True
 			GetButtonNC2().Visible = True
 			GetSplitButton14().Visible = False
 			' With two factors ButtonNC2 replaces SplitButton14 and takes its position.
 			GetButtonNC2().Left = GetSplitButton14().Left
-			GetFirstLabel().Visible = True
+			FirstLabel.Visible = True
 			GetThirdSpinBox().Visible = True
-			GetGridPanel().Visible = True
-			GetBarRadio().Visible = True
+			GridPanel.Visible = True
+			BarRadio.Visible = True
 		End If
 
 		If Chart.PlotType = BarChartRenderer.PlotKind.Grouped Then
-			GetFifthPanel().Visible = False
-			GetSecondPanel().Visible = False
-			GetFirstCheckBox().Visible = False
-			GetFirstButton().Visible = False
-			GetPanelNC2().Visible = False
-			GetPanelNC3().Visible = False
-			GetEighthPanel().Visible = False
+			FifthPanel.Visible = False
+			SecondPanel.Visible = False
+			FirstCheckBox.Visible = False
+			FirstButton.Visible = False
+			PanelNC2.Visible = False
+			PanelNC3.Visible = False
+			EighthPanel.Visible = False
 		End If
 
 		' This runs after NumFactors is fixed, because the captions depend on the factor count.
@@ -133,7 +133,7 @@ Partial Public NotInheritable Class BarChartFrm
 		' The caption suffix depends on the factor count: one string for a single factor, another
 		' for two.
 		Me.Text = _textA & StringTable.GetString(82976) & If(Chart.NumFactors = 1, StringTable.GetString(83042), StringTable.GetString(82997))
-		GetFifthMenuItem().Text = _textA & StringTable.GetString(83085)
+		FifthMenuItem.Text = _textA & StringTable.GetString(83085)
 	End Sub
 
 	''' <summary>
@@ -184,15 +184,15 @@ Partial Public NotInheritable Class BarChartFrm
 		End Select
 
 		If _majorFlagsAxis0And1 = 0 Then
-			GetButtonControl52().Enabled = False
+			ButtonControl52.Enabled = False
 		Else
-			GetButtonControl52().Enabled = True
+			ButtonControl52.Enabled = True
 		End If
 
 		If _minorFlagsAxis0And1 = 0 Then
-			GetButtonControl38().Enabled = False
+			ButtonControl38.Enabled = False
 		Else
-			GetButtonControl38().Enabled = True
+			ButtonControl38.Enabled = True
 		End If
 	End Sub
 

@@ -160,15 +160,15 @@ Partial Public NotInheritable Class BarChartFrm
     ' Only scales 1 and 2 change the panel and buttons. Any other value leaves them as they were.
     Select Case Chart.Axis(1).Scale
      Case 1
-      GetPanelNc78().Enabled = False : GetButtonControl56().Enabled = True : GetButtonControl68().Enabled = True
+      panelNc78.Enabled = False : ButtonControl56.Enabled = True : ButtonControl68.Enabled = True
      Case 2
-      GetPanelNc78().Enabled = True : GetButtonControl56().Enabled = False : GetButtonControl68().Enabled = False
+      panelNc78.Enabled = True : ButtonControl56.Enabled = False : ButtonControl68.Enabled = False
     End Select
   End Select
   UpdateAxisControls()
  End Sub
  Private Sub FillOrderList(i As Integer)
-  GetListBoxNc106().Items.Clear()
+  ListBoxNc106.Items.Clear()
   Dim Nr As Integer = Chart.NumOrder
   Dim ST(Chart.NumOrder) As String
   ' ST is filled up to index 18, so Chart.NumOrder must be at least 18. Every Chart.Order value
@@ -177,10 +177,10 @@ Partial Public NotInheritable Class BarChartFrm
   ST(7) = StringTable.ReadString(90167) : ST(8) = StringTable.ReadString(90202) : ST(9) = StringTable.ReadString(90241) : ST(10) = StringTable.ReadString(53405) : ST(11) = StringTable.ReadString(90278) : ST(12) = StringTable.ReadString(90307) : ST(13) = StringTable.ReadString(90348)
   ST(14) = StringTable.ReadString(65665) : ST(15) = StringTable.ReadString(26792) : ST(16) = StringTable.ReadString(26815) : ST(17) = StringTable.ReadString(38132) : ST(18) = StringTable.ReadString(24508)
   ' The loop is inclusive, so it adds NumOrder + 1 items. i must be -1 or a valid index.
-  For II As Integer = 0 To Nr : Dim Nc = GetListBoxNc106().Items.Add(ST(Chart.Order(II))) : Next II : GetListBoxNc106().SelectedIndex = i
+  For II As Integer = 0 To Nr : Dim Nc = ListBoxNc106.Items.Add(ST(Chart.Order(II))) : Next II : ListBoxNc106.SelectedIndex = i
  End Sub
  Private Sub FillLegendEntries(i As Integer)
-  GetListBoxNc96().Items.Clear()
+  ListBoxNc96.Items.Clear()
   ' Only three labels exist, so Legend.NumEntryOrder must be at least 2 and each EntryOrder value
   ' must be 0..2.
   Dim ST(Chart.Legend.NumEntryOrder) As String
@@ -189,7 +189,7 @@ Partial Public NotInheritable Class BarChartFrm
   Else
    ST(0) = StringTable.ReadString(89439) : ST(1) = StringTable.ReadString(26792) : ST(2) = StringTable.ReadString(26815)
   End If
-  For II As Integer = 0 To Chart.Legend.NumEntryOrder : Dim Nc = GetListBoxNc96().Items.Add(ST(Chart.Legend.EntryOrder(II))) : Next II : GetListBoxNc96().SelectedIndex = i
+  For II As Integer = 0 To Chart.Legend.NumEntryOrder : Dim Nc = ListBoxNc96.Items.Add(ST(Chart.Legend.EntryOrder(II))) : Next II : ListBoxNc96.SelectedIndex = i
  End Sub
  Private Sub DisableFirstOption()
   GetPanelNC7().Enabled = False
@@ -222,7 +222,7 @@ Partial Public NotInheritable Class BarChartFrm
    End If
    _valueE = 0
    ' Chart and BoxPlot go to the worker as a two-element object array, in that order.
-   GetRenderWorker().RunWorkerAsync(New Object() {Chart, BoxPlot})
+   RenderWorker.RunWorkerAsync(New Object() {Chart, BoxPlot})
   Else
    _valueE = 1
   End If

@@ -91,22 +91,22 @@ Partial Public NotInheritable Class BarChartFrm
 		Dim PanelCtl As Control
 		Dim OldTab As TabPage
 
-		For Each OldTab In get_ReportTabs().TabPages
+		For Each OldTab In ReportTabs.TabPages
 			For Each PanelCtl In OldTab.Controls
-				get_FooterBorderPanel().Controls.Add(PanelCtl)
+				FooterBorderPanel.Controls.Add(PanelCtl)
 			Next
 		Next OldTab
-		For Each tempctl As Control In get_ContentPanel().Controls
+		For Each tempctl As Control In ContentPanel.Controls
 			If TypeOf (tempctl) Is ButtonOrange Then
 				' This counts the orange buttons and wires each one to the same selection handler.
 				_selectedTabIndex += 1
 				AddHandler tempctl.MouseDown, AddressOf SelectOrangeButton
 			End If
 		Next
-		GetButtonOrange1().Text = _textB
+		ButtonOrange1.Text = _textB
 		' _selectedTabButton must already hold a button, because SelectOrangeButton reads its
 		' properties.
-		SelectOrangeButton(GetButtonOrange1(), New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+		SelectOrangeButton(ButtonOrange1, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
 	End Sub
 
 	Private Sub InitializeButtonTexts()
@@ -143,7 +143,7 @@ Partial Public NotInheritable Class BarChartFrm
 		_savedLabelNames(11) = StringTable.ReadString(64581)
 
 		Dim ButtonObject As Control
-		For Each ButtonObject In get_ContentPanel().Controls
+		For Each ButtonObject In ContentPanel.Controls
 			If TypeOf (ButtonObject) Is Button Then
 				Dim Ndx As Integer = SeriesModule.ParseIntegerField(ButtonObject.Name)
 				ButtonObject.Text = _savedSymbolNames(Ndx)
@@ -151,7 +151,7 @@ Partial Public NotInheritable Class BarChartFrm
 		Next
 
 		Dim BodyCtl As Control
-		For Each TabPt In get_ReportTabs().TabPages
+		For Each TabPt In ReportTabs.TabPages
 			For Each BodyCtl In TabPt.Controls
 				If TypeOf (BodyCtl) Is PanelLabelTop Then
 					Dim Ndx As Integer = SeriesModule.ParseIntegerField(BodyCtl.Name)
@@ -164,11 +164,11 @@ Partial Public NotInheritable Class BarChartFrm
 	Private Sub HideFourthTab()
 
 		' TabPages is zero-based, so 3 is the fourth page.
-		_currentTabPage = GetTabControl1().TabPages(3)
+		_currentTabPage = TabControl1.TabPages(3)
 		' The page is kept under its name so it can be restored later. Collection.Add throws on a
 		' duplicate key, so this can run only once per collection.
-		_itemCollection.Add(_currentTabPage, GetTabPage34().Name)
-		GetTabControl1().Controls.Remove(_currentTabPage)
+		_itemCollection.Add(_currentTabPage, TabPage34.Name)
+		TabControl1.Controls.Remove(_currentTabPage)
 
 	End Sub
 
@@ -189,7 +189,7 @@ Partial Public NotInheritable Class BarChartFrm
 				Dim SelectionNdx As Integer
 				SelectionNdx = SeriesModule.ParseIntegerField(_selectedTabButton.Name)
 				Dim PanelCtl As Control
-				For Each PanelCtl In get_FooterBorderPanel().Controls
+				For Each PanelCtl In FooterBorderPanel.Controls
 					' A button and its panel are paired by the number parsed from their names.
 					Dim PtrVar As Integer = SeriesModule.ParseIntegerField(PanelCtl.Name)
 					If SelectionNdx = PtrVar Then
@@ -200,7 +200,7 @@ Partial Public NotInheritable Class BarChartFrm
 				Next PanelCtl
 				' The matching panel is enabled and raised first, and only then are all the others
 				' disabled.
-				For Each PanelCtl In get_FooterBorderPanel().Controls
+				For Each PanelCtl In FooterBorderPanel.Controls
 					Dim PtrVar As Integer = SeriesModule.ParseIntegerField(PanelCtl.Name)
 					If SelectionNdx <> PtrVar Then
 						PanelCtl.Enabled = False
@@ -224,12 +224,12 @@ Partial Public NotInheritable Class BarChartFrm
 
 					Case Keys.Up
 
-						For Each PanelCtl As Control In get_ContentPanel().Controls
+						For Each PanelCtl As Control In ContentPanel.Controls
 							If PanelCtl IsNot _selectedTabButton And PanelCtl.Visible = True Then
 								If TypeOf (PanelCtl) Is ButtonOrange Then
 									' The neighbour is a visible orange button whose bottom lies
 									' within one heading-line height above the current button.
-									If PanelCtl.Bottom <= _selectedTabButton.Top And PanelCtl.Bottom >= (_selectedTabButton.Top - GetFifthHeadingLine().Height) Then
+									If PanelCtl.Bottom <= _selectedTabButton.Top And PanelCtl.Bottom >= (_selectedTabButton.Top - FifthHeadingLine.Height) Then
 										SelectOrangeButton(PanelCtl, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
 										Dim FocusFlag As Boolean = PanelCtl.Focus()
 										Exit For
@@ -239,10 +239,10 @@ Partial Public NotInheritable Class BarChartFrm
 						Next
 
 					Case Keys.Down
-						For Each PanelCtl As Control In get_ContentPanel().Controls
+						For Each PanelCtl As Control In ContentPanel.Controls
 							If PanelCtl IsNot _selectedTabButton And PanelCtl.Visible = True Then
 								If TypeOf (PanelCtl) Is ButtonOrange Then
-									If PanelCtl.Top >= _selectedTabButton.Bottom And PanelCtl.Top <= (_selectedTabButton.Bottom + GetFifthHeadingLine().Height) Then
+									If PanelCtl.Top >= _selectedTabButton.Bottom And PanelCtl.Top <= (_selectedTabButton.Bottom + FifthHeadingLine.Height) Then
 										SelectOrangeButton(PanelCtl, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
 										Dim FocusFlag As Boolean = PanelCtl.Focus()
 										Exit For
@@ -259,7 +259,7 @@ Partial Public NotInheritable Class BarChartFrm
 		ElseIf keyData = Keys.Tab And GetSaveButton().Focused Then
 			' When PlotWidth is 0, Tab goes from Save straight to Print.
 			If GlobalSettings.PlotWidth = 0 Then
-				Dim FocusFlag As Boolean = get_PrintButton().Focus()
+				Dim FocusFlag As Boolean = PrintButton.Focus()
 				retVal = True
 			End If
 
@@ -286,15 +286,15 @@ Partial Public NotInheritable Class BarChartFrm
 		If e.Button = MouseButtons.Left Then
 			Dim IsUnlocked As Boolean = (GlobalSettings.PlotWidth = 0)
 			Dim SaveBtn As Button = GetSaveButton()
-			Dim RoundedPnl As Panel = GetRoundedPanel()
-			Dim OptionsPnl As Panel = GetOptionsPanel()
-			Dim Splitter As SplitContainer = GetMainSplitter()
+			Dim RoundedPnl As Panel = RoundedPanel
+			Dim OptionsPnl As Panel = OptionsPanel
+			Dim Splitter As SplitContainer = MainSplitter
 			ChartHelpers.TogglePanelCollapse(IsUnlocked, SaveBtn, RoundedPnl, OptionsPnl, Splitter)
-			SetMainSplitter(Splitter)
+			MainSplitter = Splitter
 			' These casts need the helper to leave the controls as the NC types, or they throw
 			' InvalidCastException.
-			SetOptionsPanel(CType(OptionsPnl, PanelNC))
-			SetRoundedPanel(CType(RoundedPnl, PanelCurvedNC))
+			OptionsPanel = CType(OptionsPnl, PanelNC)
+			RoundedPanel = CType(RoundedPnl, PanelCurvedNC)
 			SetSaveButton2(CType(SaveBtn, ButtonNC))
 		End If
 	End Sub
@@ -317,7 +317,7 @@ Partial Public NotInheritable Class BarChartFrm
 	End Sub
 
 	Private Sub HandleProxyClick(sender As Object, e As EventArgs)
-		GetPrintButton().PerformClick()
+		PrintButton.PerformClick()
 	End Sub
 	'----------------------------------------------------
 
@@ -325,10 +325,10 @@ Partial Public NotInheritable Class BarChartFrm
 	Private Sub HandleCheckBoxChanged(sender As Object, e As EventArgs)
 		' This ignores check changes raised while the form is still loading.
 		If _isLoaded Then
-			Dim IsChecked As Boolean = GetShowLegendCheckBox2().Checked
-			Dim LogoPicture As PictureBox = GetLogoPictureBox()
+			Dim IsChecked As Boolean = ShowLegendCheckBox2.Checked
+			Dim LogoPicture As PictureBox = LogoPictureBox
 			ChartHelpers.ApplyPictureDisplayMode(IsChecked, LogoPicture, 0)
-			SetLogoPictureBox(CType(LogoPicture, PictureBoxNC))
+			LogoPictureBox = CType(LogoPicture, PictureBoxNC)
 		End If
 	End Sub
 
@@ -342,10 +342,10 @@ Partial Public NotInheritable Class BarChartFrm
 		' nothing.
 		Select Case BoxPlot.SPL.GraphicsInitType
 			Case 0, 1
-				GlobalSettings.IsPrinting = GetShowLegendCheckBox().Checked
+				GlobalSettings.IsPrinting = ShowLegendCheckBox.Checked
 
 			Case 2
-				GlobalSettings.IsSaved = GetShowLegendCheckBox().Checked
+				GlobalSettings.IsSaved = ShowLegendCheckBox.Checked
 
 		End Select
 	End Sub

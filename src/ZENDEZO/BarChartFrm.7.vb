@@ -17,85 +17,85 @@ Partial Public NotInheritable Class BarChartFrm
 		' The sender is matched by Name, so every combo must have a distinct Name or the first
 		' matching Case wins.
 		Select Case CType(Sender, ComboBox).Name
-			Case CType(GetComboBox5(), Control).Name
-				Chart.Axis(0).Label.Text = CType(GetComboBox5(), ComboBox).Text
-			Case CType(GetComboBox8(), Control).Name
-				Chart.Axis(1).Label.Text = CType(GetComboBox8(), ComboBox).Text
-			Case CType(GetComboBox6(), Control).Name
-				Chart.Axis(2).Label.Text = CType(GetComboBox6(), ComboBox).Text
-			Case CType(GetComboBox7(), Control).Name
-				Chart.Axis(3).Label.Text = CType(GetComboBox7(), ComboBox).Text
-			Case CType(GetComboBox4(), Control).Name
-				Chart.Labs.Title1(2).Text = CType(GetComboBox4(), ComboBox).Text
-			Case CType(GetComboBox3(), Control).Name
-				Chart.Labs.Title2(2).Text = CType(GetComboBox3(), ComboBox).Text
-			Case CType(GetComboBox2(), Control).Name
-				Chart.Labs.Title1(3).Text = CType(GetComboBox2(), ComboBox).Text
-			Case CType(GetComboBox1(), Control).Name
-				Chart.Labs.Title2(3).Text = CType(GetComboBox1(), ComboBox).Text
-			Case CType(GetComboSlot3(), Control).Name
-				Chart.Labs.Title1(0).Text = CType(GetComboSlot3(), ComboBox).Text
-			Case CType(GetComboSlot2(), Control).Name
-				Chart.Labs.Title2(0).Text = CType(GetComboSlot2(), ComboBox).Text
-			Case CType(GetComboSlot1(), Control).Name
-				Chart.Labs.Title1(1).Text = CType(GetComboSlot1(), ComboBox).Text
-			Case CType(GetComboBox9(), Control).Name
-				Chart.Labs.Title2(1).Text = CType(GetComboBox9(), ComboBox).Text
-			Case CType(get_YearCombo(), Control).Name
-				Chart.Legend.Label.Text = CType(get_YearCombo(), ComboBox).Text
-			Case CType(GetComboBox078(), Control).Name
-				Chart.Legend.Label2.Text = CType(GetComboBox078(), ComboBox).Text
-			Case CType(GetModeComboBox(), Control).Name
-				Chart.Axis(0).Ref.MaxHold = CType(GetModeComboBox(), ComboBox).Text
+			Case CType(ComboBox5, Control).Name
+				Chart.Axis(0).Label.Text = CType(ComboBox5, ComboBox).Text
+			Case CType(ComboBox8, Control).Name
+				Chart.Axis(1).Label.Text = CType(ComboBox8, ComboBox).Text
+			Case CType(ComboBox6, Control).Name
+				Chart.Axis(2).Label.Text = CType(ComboBox6, ComboBox).Text
+			Case CType(ComboBox7, Control).Name
+				Chart.Axis(3).Label.Text = CType(ComboBox7, ComboBox).Text
+			Case CType(ComboBox4, Control).Name
+				Chart.Labs.Title1(2).Text = CType(ComboBox4, ComboBox).Text
+			Case CType(ComboBox3, Control).Name
+				Chart.Labs.Title2(2).Text = CType(ComboBox3, ComboBox).Text
+			Case CType(ComboBox2, Control).Name
+				Chart.Labs.Title1(3).Text = CType(ComboBox2, ComboBox).Text
+			Case CType(ComboBox1, Control).Name
+				Chart.Labs.Title2(3).Text = CType(ComboBox1, ComboBox).Text
+			Case CType(ComboSlot3, Control).Name
+				Chart.Labs.Title1(0).Text = CType(ComboSlot3, ComboBox).Text
+			Case CType(ComboSlot2, Control).Name
+				Chart.Labs.Title2(0).Text = CType(ComboSlot2, ComboBox).Text
+			Case CType(ComboSlot1, Control).Name
+				Chart.Labs.Title1(1).Text = CType(ComboSlot1, ComboBox).Text
+			Case CType(ComboBox9, Control).Name
+				Chart.Labs.Title2(1).Text = CType(ComboBox9, ComboBox).Text
+			Case CType(YearCombo, Control).Name
+				Chart.Legend.Label.Text = CType(YearCombo, ComboBox).Text
+			Case CType(ComboBox078, Control).Name
+				Chart.Legend.Label2.Text = CType(ComboBox078, ComboBox).Text
+			Case CType(ModeComboBox, Control).Name
+				Chart.Axis(0).Ref.MaxHold = CType(ModeComboBox, ComboBox).Text
 				' Axis 1 always takes the value axis 0 was given, so the two never differ after
 				' this edit.
 				Chart.Axis(1).Ref.MaxHold = Chart.Axis(0).Ref.MaxHold
-			Case CType(GetScaleComboBox(), Control).Name
-				Chart.Axis(0).Ref.MinHold = CType(GetScaleComboBox(), ComboBox).Text
+			Case CType(ScaleComboBox, Control).Name
+				Chart.Axis(0).Ref.MinHold = CType(ScaleComboBox, ComboBox).Text
 				Chart.Axis(1).Ref.MinHold = Chart.Axis(0).Ref.MinHold
-			Case CType(GetAxisComboBox(), Control).Name
-				Chart.Axis(0).Ref.MaxLineStr = CType(GetAxisComboBox(), ComboBox).Text
+			Case CType(AxisComboBox, Control).Name
+				Chart.Axis(0).Ref.MaxLineStr = CType(AxisComboBox, ComboBox).Text
 				Chart.Axis(1).Ref.MaxLineStr = Chart.Axis(0).Ref.MaxLineStr
-			Case CType(GetFontComboBox(), Control).Name
-				Chart.Axis(0).Ref.MinLineStr = CType(GetFontComboBox(), ComboBox).Text
+			Case CType(FontComboBox, Control).Name
+				Chart.Axis(0).Ref.MinLineStr = CType(FontComboBox, ComboBox).Text
 				Chart.Axis(1).Ref.MinLineStr = Chart.Axis(0).Ref.MinLineStr
-			Case CType(GetColorComboBox(), Control).Name
-				Chart.Axis(3).Ref.MaxLineStr = CType(GetColorComboBox(), ComboBox).Text
+			Case CType(ColorComboBox, Control).Name
+				Chart.Axis(3).Ref.MaxLineStr = CType(ColorComboBox, ComboBox).Text
 				' Axis 2 mirrors axis 3 here, the reverse of the axis 0/1 pairing above.
 				Chart.Axis(2).Ref.MaxLineStr = Chart.Axis(3).Ref.MaxLineStr
-			Case CType(GetSeriesComboBox(), Control).Name
-				Chart.Axis(3).Ref.MinLineStr = CType(GetSeriesComboBox(), ComboBox).Text
+			Case CType(SeriesComboBox, Control).Name
+				Chart.Axis(3).Ref.MinLineStr = CType(SeriesComboBox, ComboBox).Text
 				Chart.Axis(2).Ref.MinLineStr = Chart.Axis(3).Ref.MinLineStr
-			Case CType(GetTypeComboBox(), Control).Name
-				Chart.Axis(3).CrossesAxis = CType(GetTypeComboBox(), ComboBox).Text
-			Case CType(GetLegendComboBox(), Control).Name
-				Chart.Axis(2).CrossesAxis = CType(GetLegendComboBox(), ComboBox).Text
-			Case CType(GetGridComboBox(), Control).Name
-				Chart.Axis(0).CrossesAxis = CType(GetGridComboBox(), ComboBox).Text
-			Case CType(GetSortComboBox(), Control).Name
-				Chart.Axis(1).CrossesAxis = CType(GetSortComboBox(), ComboBox).Text
-			Case CType(GetComboBox094(), Control).Name
+			Case CType(TypeComboBox, Control).Name
+				Chart.Axis(3).CrossesAxis = CType(TypeComboBox, ComboBox).Text
+			Case CType(LegendComboBox, Control).Name
+				Chart.Axis(2).CrossesAxis = CType(LegendComboBox, ComboBox).Text
+			Case CType(GridComboBox, Control).Name
+				Chart.Axis(0).CrossesAxis = CType(GridComboBox, ComboBox).Text
+			Case CType(SortComboBox, Control).Name
+				Chart.Axis(1).CrossesAxis = CType(SortComboBox, ComboBox).Text
+			Case CType(ComboBox094, Control).Name
 				_columnIndexA = 1
-				Call NumberParser.ParseNumberOrZero(CType(GetComboBox094(), ComboBox).Text, Chart.AxisLimits.YMin)
-			Case CType(GetComboBox098(), Control).Name
+				Call NumberParser.ParseNumberOrZero(CType(ComboBox094, ComboBox).Text, Chart.AxisLimits.YMin)
+			Case CType(ComboBox098, Control).Name
 				_columnIndexA = 1
-				Call NumberParser.ParseNumberOrZero(CType(GetComboBox098(), ComboBox).Text, Chart.AxisLimits.YMax)
-			Case CType(GetComboBox020(), Control).Name
-				Chart.GridLine1(0).Txt = CType(GetComboBox020(), ComboBox).Text
+				Call NumberParser.ParseNumberOrZero(CType(ComboBox098, ComboBox).Text, Chart.AxisLimits.YMax)
+			Case CType(ComboBox020, Control).Name
+				Chart.GridLine1(0).Txt = CType(ComboBox020, ComboBox).Text
 				' The extra lines are rebuilt from all four gridline texts, so this runs after the
 				' new text is stored. The legend is then rebuilt from the new lines.
 				Call PlotFormFactory.BuildExtraLines(Chart.NumExtraLines, Chart.ExtraLines, Chart.ExtraLineAddEnds, Chart.GridLine1(0), Chart.GridLine2(0), Chart.GridLine1(1), Chart.GridLine2(1))
 				Call RebuildLegend()
-			Case CType(GetComboBox014(), Control).Name
-				Chart.GridLine2(0).Txt = CType(GetComboBox014(), ComboBox).Text
+			Case CType(ComboBox014, Control).Name
+				Chart.GridLine2(0).Txt = CType(ComboBox014, ComboBox).Text
 				Call PlotFormFactory.BuildExtraLines(Chart.NumExtraLines, Chart.ExtraLines, Chart.ExtraLineAddEnds, Chart.GridLine1(0), Chart.GridLine2(0), Chart.GridLine1(1), Chart.GridLine2(1))
 				Call RebuildLegend()
-			Case CType(GetComboBox048(), Control).Name
-				Chart.GridLine1(1).Txt = CType(GetComboBox048(), ComboBox).Text
+			Case CType(ComboBox048, Control).Name
+				Chart.GridLine1(1).Txt = CType(ComboBox048, ComboBox).Text
 				Call PlotFormFactory.BuildExtraLines(Chart.NumExtraLines, Chart.ExtraLines, Chart.ExtraLineAddEnds, Chart.GridLine1(0), Chart.GridLine2(0), Chart.GridLine1(1), Chart.GridLine2(1))
 				Call RebuildLegend()
-			Case CType(GetComboBox038(), Control).Name
-				Chart.GridLine2(1).Txt = CType(GetComboBox038(), ComboBox).Text
+			Case CType(ComboBox038, Control).Name
+				Chart.GridLine2(1).Txt = CType(ComboBox038, ComboBox).Text
 				Call PlotFormFactory.BuildExtraLines(Chart.NumExtraLines, Chart.ExtraLines, Chart.ExtraLineAddEnds, Chart.GridLine1(0), Chart.GridLine2(0), Chart.GridLine1(1), Chart.GridLine2(1))
 				Call RebuildLegend()
 			Case CType(GetComboBoxNC1(), Control).Name
