@@ -20,10 +20,10 @@ Namespace ZENDEZO
 				AddHandler GetCheckedListBox55().ItemCheck, AddressOf CheckedItemChanged
 				AddHandler GetCheckedListBox12().ItemCheck, AddressOf CheckedItemChanged
 				AddHandler GetCheckedListBox2().ItemCheck, AddressOf CheckedItemChanged
-				AddHandler GetButtonNC4().Click, AddressOf HandleLabelButtonClick
-				AddHandler GetButtonNC3().Click, AddressOf HandleLabelButtonClick
-				AddHandler GetButtonNC6().Click, AddressOf HandleLabelButtonClick
-				AddHandler GetButtonNC5().Click, AddressOf HandleLabelButtonClick
+				AddHandler ButtonNC4.Click, AddressOf HandleLabelButtonClick
+				AddHandler ButtonNC3.Click, AddressOf HandleLabelButtonClick
+				AddHandler ButtonNC6.Click, AddressOf HandleLabelButtonClick
+				AddHandler ButtonNC5.Click, AddressOf HandleLabelButtonClick
 			End If
 
 			_stringArray4(1) = StringTable.ReadString(39448)
@@ -50,15 +50,15 @@ Namespace ZENDEZO
 				Case 100
 					cbo = GetComboBoxSelector()
 					SetComboBoxSelectedIndex(cbo, StringTable.ReadString(207083), _histogram.HP.HistoType)
-					SetComboBoxSelector(cbo)
+					ComboBoxSelector = cbo
 				Case 1
 					GetComboBoxSelector().Visible = False
-					GetLabel15().Visible = False
+					Label15.Visible = False
 			End Select
 
-			chk = GetCheckBoxTwo()
+			chk = CheckBoxTwo
 			SyncCheckBoxState(chk, _histogram.HP.CumulativeScale)
-			SetCheckBoxTwo(chk)
+			CheckBoxTwo = chk
 
 			' Bins
 
@@ -66,249 +66,249 @@ Namespace ZENDEZO
 			radioThree = GetRadioButtonThree()
 			radioTwo = GetRadioButtonTwo()
 			SetRadioGroupChecked(radioOne, radioThree, radioTwo, _histogram.HP.BinType)
-			SetRadioButtonTwo(radioTwo)
-			SetRadioButtonThree(radioThree)
-			SetRadioButtonOne(radioOne)
+			RadioButtonTwo = radioTwo
+			RadioButtonThree = radioThree
+			RadioButtonOne = radioOne
 
 			spn = GetSpinBoxFour()
 			SetClampedSpinBoxValue(spn, _histogram.HP.BinCountIn)
-			SetSpinBoxFour(spn)
+			SpinBoxFour = spn
 			spn = GetSpinBoxThree()
 			SetClampedSpinBoxValue(spn, _histogram.HP.MaxUniques)
-			SetSpinBoxThree(spn)
+			SpinBoxThree = spn
 
-			splitBtn = GetSplitButton2()
+			splitBtn = SplitButton2
 			InitFillSplitButton(splitBtn, _histogram.HP.Histo.FillG.Group(0).Fill)
-			SetSplitButton2(splitBtn)
+			SplitButton2 = splitBtn
 			splitBtn = GetSplitButton14()
 			InitLineGroupsSplitButton(splitBtn, _histogram.HP.Histo.Border.Line)
-			SetSplitButton1(splitBtn)
+			SplitButton1 = splitBtn
 
 			txt = GetTextBoxThree()
 			SetTextBoxValue(0, txt, _histogram.HP.BinIntMinStr)
-			SetTextBoxThree(txt)
+			TextBoxThree = txt
 			txt = GetTextBoxOne()
 			SetTextBoxValue(0, txt, _histogram.HP.BinNumMinStr)
-			SetTextBoxOne(txt)
+			TextBoxOne = txt
 			txt = GetTextBoxTwo()
 			SetTextBoxValue(0, txt, _histogram.HP.BinNumMaxStr)
-			SetTextBoxTwo(txt)
+			TextBoxTwo = txt
 
 			If Not _boolSetting3 Then
 				AddHandler GetSpinBox13().ValueChanged, AddressOf SpinBox13ValueChanged
 			End If
 
-			chk = GetCheckBox1()
-			pnl = GetPanel23()
+			chk = CheckBox1
+			pnl = Panel23
 			SyncCheckBoxPanel(chk, pnl, _histogram.HP.Histo.ActiveFill)
-			SetPanel22(pnl)
-			SetCheckBox1(chk)
-			chk = GetCheckBox23()
-			pnl = GetPanel16()
+			Panel22 = pnl
+			CheckBox1 = chk
+			chk = CheckBox23
+			pnl = Panel16
 			SyncCheckBoxPanel(chk, pnl, _histogram.HP.Histo.ActiveLine)
-			SetPanel1(pnl)
-			SetCheckBox22(chk)
-			chk = GetCheckBoxOne()
+			Panel1 = pnl
+			CheckBox22 = chk
+			chk = CheckBoxOne
 			SyncCheckBoxState(chk, _histogram.HP.InteriorLines)
-			SetCheckBoxOne(chk)
+			CheckBoxOne = chk
 
 			' Titles
 
-			chk = GetCheckBox43()
-			pnl = get_NcPanel8()
+			chk = CheckBox43
+			pnl = NcPanel8
 			SyncCheckBoxPanel(chk, pnl, _histogram.Labs.Title1(2).Active)
-			set_NcPanel8(pnl)
-			SetCheckBox4(chk)
+			NcPanel8 = pnl
+			CheckBox4 = chk
 			title1List = StringTable.ReadString(207132)
 			title2List = StringTable.ReadString(207165)
 			axisTitleList = StringTable.ReadString(59350)
-			cbo = get_NcComboBox5()
+			cbo = NcComboBox5
 			SetComboBoxText(cbo, title1List, _histogram.Labs.Title1(2).Text)
-			set_NcComboBox5(cbo)
-			chk = GetCheckBox13()
-			pnl = GetPanel2()
+			NcComboBox5 = cbo
+			chk = CheckBox13
+			pnl = panel2
 			SyncCheckBoxPanel(chk, pnl, _histogram.Labs.Title2(2).Active)
-			SetPanel23(pnl)
-			SetCheckBox13(chk)
+			Panel23 = pnl
+			CheckBox13 = chk
 			cbo = GetComboBox23()
 			SetComboBoxText(cbo, title2List, _histogram.Labs.Title2(2).Text)
-			SetComboBox2(cbo)
-			chk = GetCheckBox22()
-			pnl = GetPanel33()
+			ComboBox2 = cbo
+			chk = CheckBox22
+			pnl = Panel33
 			SyncCheckBoxPanel(chk, pnl, _histogram.Labs.Title1(3).Active)
-			SetPanel36(pnl)
-			SetCheckBox23(chk)
+			Panel36 = pnl
+			CheckBox23 = chk
 			cbo = GetComboBox3()
 			SetComboBoxText(cbo, axisTitleList, _histogram.Labs.Title1(3).Text)
-			SetComboBox32(cbo)
-			chk = GetCheckBox3()
-			pnl = GetPanel15()
+			ComboBox32 = cbo
+			chk = CheckBox3
+			pnl = Panel15
 			SyncCheckBoxPanel(chk, pnl, _histogram.Labs.Title2(3).Active)
-			SetPanel12(pnl)
-			SetCheckBox3(chk)
+			Panel12 = pnl
+			CheckBox3 = chk
 			cbo = GetComboBox12()
 			SetComboBoxText(cbo, axisTitleList, _histogram.Labs.Title2(3).Text)
-			SetComboBox1(cbo)
-			chk = get_NcCheckBox2()
-			pnl = get_NcPanel5()
+			ComboBox1 = cbo
+			chk = NcCheckBox2
+			pnl = NcPanel5
 			SyncCheckBoxPanel(chk, pnl, _histogram.Labs.Title1(0).Active)
-			set_NcPanel5(pnl)
-			set_NcCheckBox2(chk)
-			cbo = get_NcComboBox3()
+			NcPanel5 = pnl
+			NcCheckBox2 = chk
+			cbo = NcComboBox3
 			SetComboBoxText(cbo, title1List, _histogram.Labs.Title1(0).Text)
-			set_NcComboBox3(cbo)
-			chk = get_NcCheckBox3()
-			pnl = get_NcPanel6()
+			NcComboBox3 = cbo
+			chk = NcCheckBox3
+			pnl = NcPanel6
 			SyncCheckBoxPanel(chk, pnl, _histogram.Labs.Title2(0).Active)
-			set_NcPanel6(pnl)
-			set_NcCheckBox3(chk)
-			cbo = get_NcComboBox4()
+			NcPanel6 = pnl
+			NcCheckBox3 = chk
+			cbo = NcComboBox4
 			SetComboBoxText(cbo, title2List, _histogram.Labs.Title2(0).Text)
-			set_NcComboBox4(cbo)
-			chk = get_NcCheckBox1()
-			pnl = get_NcPanel4()
+			NcComboBox4 = cbo
+			chk = NcCheckBox1
+			pnl = NcPanel4
 			SyncCheckBoxPanel(chk, pnl, _histogram.Labs.Title1(1).Active)
-			set_NcPanel4(pnl)
-			set_NcCheckBox1(chk)
-			cbo = get_NcComboBox2()
+			NcPanel4 = pnl
+			NcCheckBox1 = chk
+			cbo = NcComboBox2
 			SetComboBoxText(cbo, axisTitleList, _histogram.Labs.Title1(1).Text)
-			set_NcComboBox2(cbo)
-			chk = get_NcCheckBox4()
-			pnl = get_NcPanel3()
+			NcComboBox2 = cbo
+			chk = NcCheckBox4
+			pnl = NcPanel3
 			SyncCheckBoxPanel(chk, pnl, _histogram.Labs.Title2(1).Active)
-			set_NcPanel3(pnl)
-			set_NcCheckBox4(chk)
-			cbo = get_NcComboBox1()
+			NcPanel3 = pnl
+			NcCheckBox4 = chk
+			cbo = NcComboBox1
 			SetComboBoxText(cbo, axisTitleList, _histogram.Labs.Title2(1).Text)
-			set_NcComboBox1(cbo)
+			NcComboBox1 = cbo
 
 			' Title fonts
 
-			btn = get_NcButton10()
+			btn = NcButton10
 			AttachButtonClickHandler(btn)
-			set_NcButton10(btn)
+			NcButton10 = btn
 			btn = GetButton4()
 			AttachButtonClickHandler(btn)
-			SetButton42(btn)
+			Button42 = btn
 			btn = GetButton62()
 			AttachButtonClickHandler(btn)
-			SetButton6(btn)
+			Button6 = btn
 			btn = GetButton2()
 			AttachButtonClickHandler(btn)
-			SetButton25(btn)
-			btn = get_NcButton9()
+			Button25 = btn
+			btn = NcButton9
 			AttachButtonClickHandler(btn)
-			set_NcButton9(btn)
-			btn = GetButton3()
+			NcButton9 = btn
+			btn = Button3
 			AttachButtonClickHandler(btn)
-			SetButton3(btn)
-			btn = GetButton5()
+			Button3 = btn
+			btn = Button5
 			AttachButtonClickHandler(btn)
-			SetButton52(btn)
-			btn = GetButton14()
+			Button52 = btn
+			btn = Button14
 			AttachButtonClickHandler(btn)
-			SetButton1(btn)
-			btn = get_NcButton6()
+			Button1 = btn
+			btn = NcButton6
 			AttachButtonClickHandler(btn)
-			set_NcButton6(btn)
-			btn = get_NcButton8()
+			NcButton6 = btn
+			btn = NcButton8
 			AttachButtonClickHandler(btn)
-			set_NcButton8(btn)
-			btn = get_NcButton4()
+			NcButton8 = btn
+			btn = NcButton4
 			AttachButtonClickHandler(btn)
-			set_NcButton4(btn)
-			btn = get_NcButton2()
+			NcButton4 = btn
+			btn = NcButton2
 			AttachButtonClickHandler(btn)
-			set_NcButton2(btn)
-			btn = get_NcButton5()
+			NcButton2 = btn
+			btn = NcButton5
 			AttachButtonClickHandler(btn)
-			set_NcButton5(btn)
-			btn = get_NcButton7()
+			NcButton5 = btn
+			btn = NcButton7
 			AttachButtonClickHandler(btn)
-			set_NcButton7(btn)
-			btn = get_NcButton3()
+			NcButton7 = btn
+			btn = NcButton3
 			AttachButtonClickHandler(btn)
-			set_NcButton3(btn)
-			btn = get_NcButton1()
+			NcButton3 = btn
+			btn = NcButton1
 			AttachButtonClickHandler(btn)
-			set_NcButton1(btn)
+			NcButton1 = btn
 
 			' Axes labels
 
-			chk = GetCheckBox29()
-			pnl = GetPanel25()
+			chk = CheckBox29
+			pnl = Panel25
 			SyncCheckBoxPanel(chk, pnl, _histogram.Axis(0).Label.Active)
-			SetPanel25(pnl)
-			SetCheckBox29(chk)
-			chk = GetCheckBox30()
-			pnl = GetPanel20()
+			Panel25 = pnl
+			CheckBox29 = chk
+			chk = CheckBox30
+			pnl = Panel20
 			SyncCheckBoxPanel(chk, pnl, _histogram.Axis(1).Label.Active)
-			SetPanel20(pnl)
-			SetCheckBox30(chk)
-			chk = get_CheckBox4()
-			pnl = get_Panel4()
+			Panel20 = pnl
+			CheckBox30 = chk
+			chk = CheckBox4
+			pnl = Panel4
 			SyncCheckBoxPanel(chk, pnl, _histogram.Axis(2).Label.Active)
-			set_Panel4(pnl)
-			set_CheckBox4(chk)
-			chk = get_CheckBox3()
-			pnl = get_Panel3()
+			Panel4 = pnl
+			CheckBox4 = chk
+			chk = CheckBox3
+			pnl = Panel3
 			SyncCheckBoxPanel(chk, pnl, _histogram.Axis(3).Label.Active)
-			set_Panel3(pnl)
-			set_CheckBox3(chk)
+			Panel3 = pnl
+			CheckBox3 = chk
 			depthLabelList = StringTable.ReadString(163444)
 			axisLabelList = StringTable.ReadString(116651)
 			cbo = GetComboBox27()
 			SetComboBoxText(cbo, axisLabelList, _histogram.Axis(0).Label.Text)
-			SetComboBox27(cbo)
+			ComboBox27 = cbo
 			cbo = GetComboBox22()
 			SetComboBoxText(cbo, axisLabelList, _histogram.Axis(1).Label.Text)
-			SetComboBox22(cbo)
-			cbo = get_ComboBox4()
+			ComboBox22 = cbo
+			cbo = ComboBox4
 			SetComboBoxText(cbo, depthLabelList, _histogram.Axis(2).Label.Text)
-			set_ComboBox4(cbo)
-			cbo = get_ComboBox3()
+			ComboBox4 = cbo
+			cbo = ComboBox3
 			SetComboBoxText(cbo, depthLabelList, _histogram.Axis(3).Label.Text)
-			set_ComboBox3(cbo)
+			ComboBox3 = cbo
 
 			btn = GetButton28()
 			AttachButtonClickHandler(btn)
-			SetButton28(btn)
-			btn = GetButton26()
+			Button28 = btn
+			btn = Button26
 			AttachButtonClickHandler(btn)
-			SetButton262(btn)
-			btn = get_Button10()
+			Button262 = btn
+			btn = Button10
 			AttachButtonClickHandler(btn)
-			set_Button10(btn)
+			Button10 = btn
 			btn = GetButton232()
 			AttachButtonClickHandler(btn)
-			SetButton23(btn)
-			btn = GetButton21()
+			Button23 = btn
+			btn = Button21
 			AttachButtonClickHandler(btn)
-			SetButton21(btn)
-			btn = get_Button13()
+			Button21 = btn
+			btn = Button13
 			AttachButtonClickHandler(btn)
-			set_Button13(btn)
-			btn = get_Button4()
+			Button13 = btn
+			btn = Button4
 			AttachButtonClickHandler(btn)
-			set_Button4(btn)
-			btn = get_Button3()
+			Button4 = btn
+			btn = Button3
 			AttachButtonClickHandler(btn)
-			set_Button3(btn)
-			btn = GetButton11()
+			Button3 = btn
+			btn = Button11
 			AttachButtonClickHandler(btn)
-			SetButton11(btn)
-			btn = get_Button2()
+			Button11 = btn
+			btn = Button2
 			AttachButtonClickHandler(btn)
-			set_Button2(btn)
-			btn = get_Button1()
+			Button2 = btn
+			btn = Button1
 			AttachButtonClickHandler(btn)
-			set_Button1(btn)
-			btn = GetButton142()
+			Button1 = btn
+			btn = Button142
 			AttachButtonClickHandler(btn)
-			SetButton14(btn)
+			Button14 = btn
 			btn = GetButton06()
 			AttachButtonClickHandler(btn)
-			SetButton06(btn)
+			Button06 = btn
 
 			' Comments
 
@@ -316,22 +316,22 @@ Namespace ZENDEZO
 			With _histogram.Labs.Comments(1)
 				txt = GetTextBox07()
 				SetTextBoxValue(0, txt, .Text)
-				SetTextBox07(txt)
+				TextBox07 = txt
 				txt = GetTextBoxNC5()
 				SetTextBoxValue(0, txt, .LocationV(.LayType))
-				SetTextBoxNC5(txt)
+				TextBoxNC5 = txt
 				txt = GetTextBox03()
 				SetTextBoxValue(0, txt, .LocationH(.LayType))
-				SetTextBox03(txt)
+				TextBox03 = txt
 				spn = GetSpinBox05()
 				SetClampedSpinBoxValue(spn, .Rotation(.LayType))
-				SetSpinBox052(spn)
+				SpinBox052 = spn
 				spn = GetSpinBoxNC1()
 				SetClampedSpinBoxValue(spn, .ShiftV(.LayType))
-				SetSpinBoxNC1(spn)
+				SpinBoxNC1 = spn
 				spn = GetSpinBoxNC2()
 				SetClampedSpinBoxValue(spn, .ShiftH(.LayType))
-				SetSpinBox012(spn)
+				SpinBox012 = spn
 			End With
 
 			' Bin units and scale
@@ -339,154 +339,154 @@ Namespace ZENDEZO
 			binUnitTypeList = StringTable.ReadString(117289)
 			cbo = GetComboBoxOne()
 			SetComboBoxIndexValue(cbo, binUnitTypeList, _histogram.HP.BinUnitType)
-			SetComboBoxOne(cbo)
+			ComboBoxOne = cbo
 			histoScaleList = StringTable.ReadString(207172)
 			cbo = GetComboBox32()
 			SetComboBoxIndexValue(cbo, histoScaleList, _histogram.HP.HistoScale)
-			SetComboBox322(cbo)
+			ComboBox322 = cbo
 			binUnitList = StringTable.ReadString(117157)
 			cbo = GetComboBoxTwo()
 			SetComboBoxTextFromValue(cbo, binUnitList, _histogram.HP.BinUnitIn)
-			SetComboBoxTwo(cbo)
+			ComboBoxTwo = cbo
 
 			' References
 
 			minList = StringTable.ReadString(59688)
-			cbo = get_ComboBox6()
+			cbo = ComboBox6
 			SetComboBoxText(cbo, minList, _histogram.Axis(3).Ref.MinHold)
-			set_ComboBox6(cbo)
+			ComboBox6 = cbo
 			maxList = StringTable.ReadString(59763)
-			cbo = get_ComboBox5()
+			cbo = ComboBox5
 			SetComboBoxText(cbo, maxList, _histogram.Axis(3).Ref.MaxHold)
-			set_ComboBox5(cbo)
+			ComboBox5 = cbo
 			cbo = GetComboBox36()
 			SetComboBoxText(cbo, maxList, _histogram.Axis(0).Ref.MaxHold)
-			SetComboBox36(cbo)
+			ComboBox36 = cbo
 			minList = StringTable.ReadString(59840)
 			cbo = GetComboBox5()
 			SetComboBoxText(cbo, minList, _histogram.Axis(3).Ref.MinLineStr)
-			SetComboBox5(cbo)
+			ComboBox5 = cbo
 			cbo = GetComboBox05()
 			SetComboBoxText(cbo, minList, _histogram.Axis(0).Ref.MinLineStr)
-			SetComboBox05(cbo)
+			ComboBox05 = cbo
 			maxList = StringTable.ReadString(59925)
 			cbo = GetComboBox4()
 			SetComboBoxText(cbo, maxList, _histogram.Axis(3).Ref.MaxLineStr)
-			SetComboBox4(cbo)
+			ComboBox4 = cbo
 			cbo = GetComboBox03()
 			SetComboBoxText(cbo, maxList, _histogram.Axis(0).Ref.MaxLineStr)
-			SetComboBox03(cbo)
+			ComboBox03 = cbo
 
 			' Axes crossing
 
 			crossesList = StringTable.ReadString(60012)
 			cbo = GetComboBox13()
 			SetComboBoxText(cbo, crossesList, _histogram.Axis(0).CrossesAxis)
-			SetComboBox13(cbo)
+			ComboBox13 = cbo
 			cbo = GetComboBox15()
 			SetComboBoxText(cbo, crossesList, _histogram.Axis(1).CrossesAxis)
-			SetComboBox15(cbo)
-			cbo = get_ComboBox2()
+			ComboBox15 = cbo
+			cbo = ComboBox2
 			SetComboBoxText(cbo, crossesList, _histogram.Axis(3).CrossesAxis)
-			set_ComboBox2(cbo)
-			cbo = get_ComboBox1()
+			ComboBox2 = cbo
+			cbo = ComboBox1
 			SetComboBoxText(cbo, crossesList, _histogram.Axis(2).CrossesAxis)
-			set_ComboBox1(cbo)
+			ComboBox1 = cbo
 
 			' Grid line labels
 
 			gridTextList = StringTable.ReadString(60067)
 			cbo = GetComboBoxNc16()
 			SetComboBoxText(cbo, gridTextList, _histogram.GridLine1(0).Txt)
-			SetComboBoxNc16(cbo)
+			ComboBoxNc16 = cbo
 			cbo = GetComboBoxNc11()
 			SetComboBoxText(cbo, gridTextList, _histogram.GridLine2(0).Txt)
-			SetComboBoxNc11(cbo)
+			ComboBoxNc11 = cbo
 			cbo = GetComboBox52()
 			SetComboBoxText(cbo, gridTextList, _histogram.GridLine1(1).Txt)
-			SetComboBox52(cbo)
+			ComboBox52 = cbo
 			cbo = GetComboBox47()
 			SetComboBoxText(cbo, gridTextList, _histogram.GridLine2(1).Txt)
-			SetComboBox47(cbo)
+			ComboBox47 = cbo
 
 			PlotFormFactory.BuildExtraLines(_histogram.NumExtraLines, _histogram.ExtraLines, _histogram.ExtraLineAddEnds, _histogram.GridLine1(0), _histogram.GridLine2(0), _histogram.GridLine1(1), _histogram.GridLine2(1))
 			RebuildLegendGroups()
 
 			' Axes lines
 
-			chk = GetCheckBox09()
-			pnl = GetPanel10()
+			chk = CheckBox09
+			pnl = Panel10
 			SyncCheckBoxPanel(chk, pnl, _histogram.Axis(0).Line.Active)
-			SetPanel103(pnl)
-			SetCheckBox09(chk)
-			chk = GetCheckBox18()
-			pnl = GetPanel14()
+			Panel103 = pnl
+			CheckBox09 = chk
+			chk = CheckBox18
+			pnl = Panel14
 			SyncCheckBoxPanel(chk, pnl, _histogram.Axis(1).Line.Active)
-			SetPanel14(pnl)
-			SetCheckBox18(chk)
-			chk = get_CheckBox2()
-			pnl = GetPanel132()
+			Panel14 = pnl
+			CheckBox18 = chk
+			chk = CheckBox2
+			pnl = Panel132
 			SyncCheckBoxPanel(chk, pnl, _histogram.Axis(2).Line.Active)
-			SetPanel132(pnl)
-			set_CheckBox2(chk)
-			chk = get_CheckBox1()
-			pnl = get_Panel1()
+			Panel132 = pnl
+			CheckBox2 = chk
+			chk = CheckBox1
+			pnl = Panel1
 			SyncCheckBoxPanel(chk, pnl, _histogram.Axis(3).Line.Active)
-			set_Panel1(pnl)
-			set_CheckBox1(chk)
+			Panel1 = pnl
+			CheckBox1 = chk
 			splitBtn = GetSplitButton12()
 			InitLineGroupsSplitButton(splitBtn, _histogram.Axis(0).Line)
-			SetSplitButton122(splitBtn)
+			SplitButton122 = splitBtn
 			splitBtn = GetSplitButton16()
 			InitLineGroupsSplitButton(splitBtn, _histogram.Axis(1).Line)
-			SetSplitButton16(splitBtn)
+			SplitButton16 = splitBtn
 			splitBtn = GetSplitButton1()
 			InitLineGroupsSplitButton(splitBtn, _histogram.Axis(2).Line)
-			SetSplitButton12(splitBtn)
-			splitBtn = get_SplitButton1()
+			SplitButton12 = splitBtn
+			splitBtn = SplitButton1
 			InitLineGroupsSplitButton(splitBtn, _histogram.Axis(3).Line)
-			set_SplitButton1(splitBtn)
-			btn = get_Button5()
+			SplitButton1 = splitBtn
+			btn = Button5
 			AttachButtonClickHandler(btn)
-			set_Button5(btn)
-			btn = GetButton38()
+			Button5 = btn
+			btn = Button38
 			AttachButtonClickHandler(btn)
-			SetButton38(btn)
+			Button38 = btn
 
 			' Reference lines
 
-			chk = get_CheckBox8()
-			pnl = get_Panel10()
+			chk = CheckBox8
+			pnl = Panel10
 			SyncCheckBoxPanel(chk, pnl, _histogram.Axis(0).Ref.Active)
-			set_Panel10(pnl)
-			set_CheckBox8(chk)
-			chk = get_CheckBox10()
-			pnl = get_Panel12()
+			Panel10 = pnl
+			CheckBox8 = chk
+			chk = CheckBox10
+			pnl = Panel12
 			SyncCheckBoxPanel(chk, pnl, _histogram.Axis(1).Ref.Active)
-			set_Panel12(pnl)
-			set_CheckBox10(chk)
-			chk = GetCheckBox10()
-			pnl = GetPanel8()
+			Panel12 = pnl
+			CheckBox10 = chk
+			chk = CheckBox10
+			pnl = panel8
 			SyncCheckBoxPanel(chk, pnl, _histogram.Axis(2).Ref.Active)
-			SetPanel82(pnl)
-			SetCheckBox10(chk)
-			chk = GetCheckBox72()
-			pnl = GetPanel103()
+			Panel82 = pnl
+			CheckBox10 = chk
+			chk = CheckBox72
+			pnl = Panel103
 			SyncCheckBoxPanel(chk, pnl, _histogram.Axis(3).Ref.Active)
-			SetPanel10(pnl)
-			SetCheckBox72(chk)
-			btn = get_Button11()
+			Panel10 = pnl
+			CheckBox72 = chk
+			btn = Button11
 			AttachButtonClickHandler(btn)
-			set_Button11(btn)
-			btn = get_Button14()
+			Button11 = btn
+			btn = Button14
 			AttachButtonClickHandler(btn)
-			set_Button14(btn)
+			Button14 = btn
 			btn = GetButton12()
 			AttachButtonClickHandler(btn)
-			SetButton12(btn)
+			Button12 = btn
 			btn = GetButton15()
 			AttachButtonClickHandler(btn)
-			SetButton152(btn)
+			Button152 = btn
 			btn = GetLeftRefLabFormat()
 			AttachButtonClickHandler(btn)
 			SetLeftRefLabFormat(btn)
@@ -502,113 +502,113 @@ Namespace ZENDEZO
 
 			' Tick marks
 
-			chk = get_CheckBox9()
-			pnl = get_Panel13()
+			chk = CheckBox9
+			pnl = Panel13
 			SyncCheckBoxPanel(chk, pnl, _histogram.Axis(0).TickMajor.Active)
-			SetPanelExtra(pnl)
-			set_CheckBox9(chk)
-			chk = get_CheckBox7()
-			pnl = get_Panel11()
+			PanelExtra = pnl
+			CheckBox9 = chk
+			chk = CheckBox7
+			pnl = Panel11
 			SyncCheckBoxPanel(chk, pnl, _histogram.Axis(1).TickMajor.Active)
-			set_Panel11(pnl)
-			set_CheckBox7(chk)
-			chk = get_CheckBox6()
-			pnl = get_Panel8()
+			Panel11 = pnl
+			CheckBox7 = chk
+			chk = CheckBox6
+			pnl = panel8
 			SyncCheckBoxPanel(chk, pnl, _histogram.Axis(0).TickMinor.Active)
-			set_Panel8(pnl)
-			set_CheckBox6(chk)
-			chk = get_CheckBox5()
-			pnl = get_Panel7()
+			panel8 = pnl
+			CheckBox6 = chk
+			chk = CheckBox5
+			pnl = Panel7
 			SyncCheckBoxPanel(chk, pnl, _histogram.Axis(1).TickMinor.Active)
-			set_Panel7(pnl)
-			set_CheckBox5(chk)
-			chk = GetCheckBox82()
-			pnl = GetPanel9()
+			Panel7 = pnl
+			CheckBox5 = chk
+			chk = CheckBox82
+			pnl = Panel9
 			SyncCheckBoxPanel(chk, pnl, _histogram.Axis(2).TickMajor.Active)
-			SetPanel9(pnl)
-			SetCheckBox83(chk)
-			chk = GetCheckBox92()
-			pnl = GetPanel11()
+			Panel9 = pnl
+			CheckBox83 = chk
+			chk = CheckBox92
+			pnl = Panel11
 			SyncCheckBoxPanel(chk, pnl, _histogram.Axis(3).TickMajor.Active)
-			SetPanel112(pnl)
-			SetCheckBox9(chk)
-			chk = GetCheckBox6()
-			pnl = GetPanel62()
+			Panel112 = pnl
+			CheckBox9 = chk
+			chk = CheckBox6
+			pnl = Panel62
 			SyncCheckBoxPanel(chk, pnl, _histogram.Axis(2).TickMinor.Active)
-			SetPanel62(pnl)
-			SetCheckBox62(chk)
-			chk = GetCheckBox5()
-			pnl = GetPanel5()
+			Panel62 = pnl
+			CheckBox62 = chk
+			chk = CheckBox5
+			pnl = panel5
 			SyncCheckBoxPanel(chk, pnl, _histogram.Axis(3).TickMinor.Active)
-			SetPanel52(pnl)
-			SetCheckBox56(chk)
+			Panel52 = pnl
+			CheckBox56 = chk
 
 			btn = GetButton01()
 			AttachButtonClickHandler(btn)
-			SetButton01(btn)
-			btn = get_Button8()
+			Button01 = btn
+			btn = Button8
 			AttachButtonClickHandler(btn)
-			set_Button8(btn)
-			btn = get_Button12()
+			Button8 = btn
+			btn = Button12
 			AttachButtonClickHandler(btn)
-			set_Button12(btn)
-			btn = get_Button6()
+			Button12 = btn
+			btn = Button6
 			AttachButtonClickHandler(btn)
-			set_Button6(btn)
+			Button6 = btn
 			btn = GetButton13()
 			AttachButtonClickHandler(btn)
-			SetButton13(btn)
+			Button13 = btn
 			btn = GetButton9()
 			AttachButtonClickHandler(btn)
-			SetButton9(btn)
+			Button9 = btn
 			btn = GetButton16()
 			AttachButtonClickHandler(btn)
-			SetButton16(btn)
+			Button16 = btn
 			btn = GetButton8()
 			AttachButtonClickHandler(btn)
-			SetButton8(btn)
+			Button8 = btn
 			btn = GetButton10()
 			AttachButtonClickHandler(btn)
-			SetButton10(btn)
-			btn = get_Button9()
+			Button10 = btn
+			btn = Button9
 			AttachButtonClickHandler(btn)
-			set_Button9(btn)
+			Button9 = btn
 			btn = GetButton7()
 			AttachButtonClickHandler(btn)
-			SetButton7(btn)
-			btn = get_Button7()
+			Button7 = btn
+			btn = Button7
 			AttachButtonClickHandler(btn)
-			set_Button7(btn)
-			btn = GetButton302()
+			Button7 = btn
+			btn = Button302
 			AttachButtonClickHandler(btn)
-			SetButton30(btn)
-			btn = GetButton29()
+			Button30 = btn
+			btn = Button29
 			AttachButtonClickHandler(btn)
-			SetButton29(btn)
-			btn = GetButton262()
+			Button29 = btn
+			btn = Button262
 			AttachButtonClickHandler(btn)
-			SetButton26(btn)
-			btn = GetButton242()
+			Button26 = btn
+			btn = Button242
 			AttachButtonClickHandler(btn)
-			SetButton24(btn)
-			btn = GetButton24()
+			Button24 = btn
+			btn = Button24
 			AttachButtonClickHandler(btn)
-			SetButton2(btn)
-			btn = GetButton1()
+			Button2 = btn
+			btn = Button1
 			AttachButtonClickHandler(btn)
-			SetButton17(btn)
-			btn = GetButton23()
+			Button17 = btn
+			btn = Button23
 			AttachButtonClickHandler(btn)
-			SetButton232(btn)
-			btn = GetButton222()
+			Button232 = btn
+			btn = Button222
 			AttachButtonClickHandler(btn)
-			SetButton222(btn)
-			btn = GetButton19()
+			Button222 = btn
+			btn = Button19
 			AttachButtonClickHandler(btn)
-			SetButton19(btn)
-			btn = GetButton18()
+			Button19 = btn
+			btn = Button18
 			AttachButtonClickHandler(btn)
-			SetButton18(btn)
+			Button18 = btn
 
 			PopulateBorderList(0)
 			PopulateLegendList(0)
@@ -616,138 +616,138 @@ Namespace ZENDEZO
 
 			' Border
 
-			chk = GetCheckBox28()
-			pnl = GetPanel21()
+			chk = CheckBox28
+			pnl = Panel21
 			SyncCheckBoxPanel(chk, pnl, _histogram.BorderBoxHort.Active)
-			SetPanel21(pnl)
-			SetCheckBox28(chk)
-			chk = GetCheckBox25()
-			pnl = GetPanel19()
+			Panel21 = pnl
+			CheckBox28 = chk
+			chk = CheckBox25
+			pnl = Panel19
 			SyncCheckBoxPanel(chk, pnl, _histogram.BorderDotHort.Active)
-			SetPanel19(pnl)
-			SetCheckBox25(chk)
+			Panel19 = pnl
+			CheckBox25 = chk
 
 			' Density trace, frequency polygon and normal curve
 
-			splitBtn = GetSplitButton3()
+			splitBtn = SplitButton3
 			InitFillSplitButton(splitBtn, _histogram.DTraceLine.FillG.Group(0).Fill)
-			SetSplitButton3(splitBtn)
-			splitBtn = GetSplitButton7()
+			SplitButton3 = splitBtn
+			splitBtn = SplitButton7
 			InitFillSplitButton(splitBtn, _histogram.FreqPoly.FillG.Group(0).Fill)
-			SetSplitButton7(splitBtn)
-			splitBtn = GetSplitButton5()
+			SplitButton7 = splitBtn
+			splitBtn = SplitButton5
 			InitFillSplitButton(splitBtn, _histogram.Normal.FillG.Group(0).Fill)
-			SetSplitButton5(splitBtn)
+			SplitButton5 = splitBtn
 
 			spn = GetSpinBoxTwo()
 			SetClampedSpinBoxValue(spn, _histogram.DTracePcntData)
-			SetSpinBoxTwo(spn)
+			SpinBoxTwo = spn
 			spn = GetSpinBox22()
 			SetClampedSpinBoxValue(spn, _histogram.DTraceLine.FillG.Group(0).Transparency)
-			SetSpinBox2(spn)
+			SpinBox2 = spn
 			spn = GetSpinBoxOne()
 			SetClampedSpinBoxValue(spn, _histogram.DTraceNumCalcs)
-			SetSpinBoxOne(spn)
+			SpinBoxOne = spn
 			spn = GetSpinBox42()
 			SetClampedSpinBoxValue(spn, _histogram.FreqPoly.FillG.Group(0).Transparency)
-			SetSpinBox44(spn)
+			SpinBox44 = spn
 			spn = GetSpinBox33()
 			SetClampedSpinBoxValue(spn, _histogram.Normal.FillG.Group(0).Transparency)
-			SetSpinBox3(spn)
+			SpinBox3 = spn
 			spn = GetSpinBox5()
 			SetClampedSpinBoxValue(spn, _histogram.NormalNumCalcs)
-			SetSpinBox52(spn)
+			SpinBox52 = spn
 
-			chk = GetCheckBox4()
-			pnl = GetPanel63()
+			chk = CheckBox4
+			pnl = Panel63
 			SyncCheckBoxPanel(chk, pnl, _histogram.DTraceLine.ActiveLine)
-			SetPanel63(pnl)
-			SetCheckBox43(chk)
-			chk = GetCheckBox32()
-			pnl = GetPanel42()
+			Panel63 = pnl
+			CheckBox43 = chk
+			chk = CheckBox32
+			pnl = Panel42
 			SyncCheckBoxPanel(chk, pnl, _histogram.DTraceLine.ActiveFill)
-			SetPanel42(pnl)
-			SetCheckBox35(chk)
-			chk = GetCheckBox8()
-			pnl = GetPanel133()
+			Panel42 = pnl
+			CheckBox35 = chk
+			chk = CheckBox8
+			pnl = Panel133
 			SyncCheckBoxPanel(chk, pnl, _histogram.FreqPoly.ActiveLine)
-			SetPanel133(pnl)
-			SetCheckBox8(chk)
-			chk = GetCheckBox7()
-			pnl = GetPanel112()
+			Panel133 = pnl
+			CheckBox8 = chk
+			chk = CheckBox7
+			pnl = Panel112
 			SyncCheckBoxPanel(chk, pnl, _histogram.FreqPoly.ActiveFill)
-			SetPanel11(pnl)
-			SetCheckBox7(chk)
-			chk = GetCheckBox62()
-			pnl = GetPanel102()
+			Panel11 = pnl
+			CheckBox7 = chk
+			chk = CheckBox62
+			pnl = Panel102
 			SyncCheckBoxPanel(chk, pnl, _histogram.Normal.ActiveLine)
-			SetPanel104(pnl)
-			SetCheckBox63(chk)
-			chk = GetCheckBox52()
-			pnl = GetPanel82()
+			Panel104 = pnl
+			CheckBox63 = chk
+			chk = CheckBox52
+			pnl = Panel82
 			SyncCheckBoxPanel(chk, pnl, _histogram.Normal.ActiveFill)
-			SetPanel83(pnl)
-			SetCheckBox55(chk)
-			chk = GetCheckBox9()
-			pnl = GetPanel142()
+			Panel83 = pnl
+			CheckBox55 = chk
+			chk = CheckBox9
+			pnl = Panel142
 			SyncCheckBoxPanel(chk, pnl, _histogram.MeanLineHort.ActiveLine)
-			SetPanel143(pnl)
-			SetCheckBox92(chk)
+			Panel143 = pnl
+			CheckBox92 = chk
 
 			' Plot area
 
-			chk = GetCheckBox45()
-			pnl = GetPanel46()
+			chk = CheckBox45
+			pnl = Panel46
 			SyncCheckBoxPanel(chk, pnl, _histogram.PD.ShowBackgroundFrame)
-			SetPanel46(pnl)
-			SetCheckBox45(chk)
-			chk = GetCheckBox442()
-			pnl = GetPanel40()
+			Panel46 = pnl
+			CheckBox45 = chk
+			chk = CheckBox442
+			pnl = Panel40
 			SyncCheckBoxPanel(chk, pnl, _histogram.PD.ShowBackgroundFill)
-			SetPanel40(pnl)
-			SetCheckBox44(chk)
-			chk = GetCheckBox37()
-			pnl = GetPanel332()
+			Panel40 = pnl
+			CheckBox44 = chk
+			chk = CheckBox37
+			pnl = Panel332
 			SyncCheckBoxPanel(chk, pnl, _histogram.PD.ShowInteriorFill)
-			SetPanel33(pnl)
-			SetCheckBox37(chk)
+			Panel33 = pnl
+			CheckBox37 = chk
 			splitBtn = GetSplitButton47()
 			InitLineGroupsSplitButton(splitBtn, _histogram.PD.BackgroundFrame)
-			SetSplitButton47(splitBtn)
-			splitBtn = GetSplitButton43()
+			SplitButton47 = splitBtn
+			splitBtn = SplitButton43
 			InitFillSplitButton(splitBtn, _histogram.PD.BackgroundFill)
-			SetSplitButton43(splitBtn)
-			splitBtn = GetSplitButton35()
+			SplitButton43 = splitBtn
+			splitBtn = SplitButton35
 			InitFillSplitButton(splitBtn, _histogram.PD.InteriorFill)
-			SetSplitButton35(splitBtn)
+			SplitButton35 = splitBtn
 			spn = GetSpinBox41()
 			SetClampedSpinBoxValue(spn, _histogram.PD.BackgroundTransparency)
-			SetSpinBox41(spn)
+			SpinBox41 = spn
 			spn = GetSpinBox36()
 			SetClampedSpinBoxValue(spn, _histogram.PD.InteriorTransparency)
-			SetSpinBox36(spn)
+			SpinBox36 = spn
 			spn = GetSpinBox06()
 			SetClampedSpinBoxValue(spn, _histogram.PD.Margin(2))
-			SetSpinBox06(spn)
+			SpinBox06 = spn
 			spn = GetSpinBox052()
 			SetClampedSpinBoxValue(spn, _histogram.PD.Margin(3))
-			SetSpinBox05(spn)
+			SpinBox05 = spn
 			spn = GetSpinBox04()
 			SetClampedSpinBoxValue(spn, _histogram.PD.Margin(0))
-			SetSpinBox04(spn)
+			SpinBox04 = spn
 			spn = GetSpinBox03()
 			SetClampedSpinBoxValue(spn, _histogram.PD.Margin(1))
-			SetSpinBox03(spn)
+			SpinBox03 = spn
 			spn = GetSpinBox50()
 			SetClampedSpinBoxValue(spn, _histogram.PD.DataHeight)
-			SetSpinBox50(spn)
+			SpinBox50 = spn
 			spn = GetSpinBox51()
 			SetClampedSpinBoxValue(spn, _histogram.PD.DataWidth)
-			SetSpinBox51(spn)
+			SpinBox51 = spn
 
 			GetPanelControl42().Enabled = False
 			GetPanel83().Enabled = False
-			GetPanel31().Enabled = False
+			Panel31.Enabled = False
 			GetPanel6().Enabled = False
 
 			ReservedIndexHandler(0)
@@ -757,180 +757,180 @@ Namespace ZENDEZO
 				GetCheckedListBox1().SelectedIndex = 0
 			End If
 
-			btn = GetButtonNc40()
+			btn = ButtonNc40
 			AttachButtonClickHandler(btn)
-			SetButtonNc40(btn)
-			btn = GetButtonNc45()
+			ButtonNc40 = btn
+			btn = ButtonNc45
 			AttachButtonClickHandler(btn)
-			SetButtonNc45(btn)
+			ButtonNc45 = btn
 
 			' Legend
 
 			InitializeLegendRadios()
 
-			chk = GetCheckBoxNc48()
-			pnl = GetPanelNc39()
+			chk = CheckBoxNc48
+			pnl = PanelNC39
 			SyncCheckBoxPanel(chk, pnl, _histogram.Legend.Label.Active)
-			SetPanelNc39(pnl)
-			SetCheckBoxNc48(chk)
-			chk = GetCheckBoxNc43()
-			pnl = GetPanelNc44()
+			PanelNC39 = pnl
+			CheckBoxNc48 = chk
+			chk = CheckBoxNc43
+			pnl = panelNC44
 			SyncCheckBoxPanel(chk, pnl, _histogram.Legend.Label2.Active)
-			SetPanelNc44(pnl)
-			SetCheckBoxNc43(chk)
-			chk = GetCheckBoxNc53()
+			panelNC44 = pnl
+			CheckBoxNc43 = chk
+			chk = CheckBoxNc53
 			SyncCheckBoxState(chk, _histogram.Legend.Active)
-			SetCheckBoxNc53(chk)
-			chk = GetCheckBoxNc37()
-			pnl = GetPanelNc35()
+			CheckBoxNc53 = chk
+			chk = CheckBoxNc37
+			pnl = panelNC35
 			SyncCheckBoxPanel(chk, pnl, _histogram.Legend.ShowFrame)
-			SetPanelNc35(pnl)
-			SetCheckBoxNc37(chk)
-			chk = GetCheckBoxNc34()
-			pnl = GetPanelNc29()
+			panelNC35 = pnl
+			CheckBoxNc37 = chk
+			chk = CheckBoxNc34
+			pnl = PanelNC29
 			SyncCheckBoxPanel(chk, pnl, _histogram.Legend.ShowFill)
-			SetPanelNc29(pnl)
-			SetCheckBoxNc34(chk)
+			PanelNC29 = pnl
+			CheckBoxNc34 = chk
 
 			' Groups
 
-			chk = GetCheckBox12()
-			pnl = GetPanel27()
-			pnl2 = GetPanel3()
+			chk = CheckBox12
+			pnl = Panel27
+			pnl2 = Panel3
 			SyncCheckBoxPanels(chk, pnl, pnl2, _histogram.Legend.ShowGroups)
-			SetPanel34(pnl2)
-			SetPanel27(pnl)
-			SetCheckBox12(chk)
-			chk = GetCheckBox55()
+			Panel34 = pnl2
+			Panel27 = pnl
+			CheckBox12 = chk
+			chk = CheckBox55
 			SyncCheckBoxState(chk, _histogram.Legend.TLab(1).NewColumn)
-			SetCheckBox5(chk)
-			chk = GetCheckBoxControl60()
+			CheckBox5 = chk
+			chk = CheckBoxControl60
 			SyncCheckBoxState(chk, _histogram.Legend.VLab(1).NewColumn)
-			SetCheckBoxControl61(chk)
-			chk = GetCheckBox42()
-			pnl2 = GetPanel104()
+			CheckBoxControl61 = chk
+			chk = CheckBox42
+			pnl2 = Panel104
 			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.TLab(1).ShowVertSpace)
-			SetPanel102(pnl2)
-			SetCheckBox42(chk)
-			chk = GetCheckBoxControl58()
-			pnl2 = GetPanelControl54()
+			Panel102 = pnl2
+			CheckBox42 = chk
+			chk = CheckBoxControl58
+			pnl2 = PanelControl54
 			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.VLab(1).ShowVertSpace)
-			SetPanelControl55(pnl2)
-			SetCheckBoxControl59(chk)
-			chk = GetCheckBox33()
-			pnl2 = GetPanel93()
+			PanelControl55 = pnl2
+			CheckBoxControl59 = chk
+			chk = CheckBox33
+			pnl2 = Panel93
 			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.TLab(1).CustomTitle)
-			SetPanel92(pnl2)
-			SetCheckBox33(chk)
-			chk = GetCheckBoxControl52()
-			pnl2 = GetPanelControl44()
+			Panel92 = pnl2
+			CheckBox33 = chk
+			chk = CheckBoxControl52
+			pnl2 = PanelControl44
 			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.VLab(1).CustomTitle)
-			SetPanelControl45(pnl2)
-			SetCheckBoxControl53(chk)
+			PanelControl45 = pnl2
+			CheckBoxControl53 = chk
 
 			' Label
 
 			legendLabelList = StringTable.ReadString(60160)
 			cbo = GetComboBoxNc41()
 			SetComboBoxText(cbo, legendLabelList, _histogram.Legend.Label.Text)
-			SetComboBoxNc41(cbo)
+			ComboBoxNc41 = cbo
 			cbo = GetComboBoxNc46()
 			SetComboBoxText(cbo, legendLabelList, _histogram.Legend.Label2.Text)
-			SetComboBoxNc46(cbo)
-			splitBtn = GetSplitButton30()
+			ComboBoxNc46 = cbo
+			splitBtn = SplitButton30
 			InitFillSplitButton(splitBtn, _histogram.Legend.Fill)
-			SetSplitButton30(splitBtn)
+			SplitButton30 = splitBtn
 			splitBtn = GetSplitButton36()
 			InitLineGroupsSplitButton(splitBtn, _histogram.Legend.Frame)
-			SetSplitButton36(splitBtn)
+			SplitButton36 = splitBtn
 
 			btn = GetButtonNc42()
 			AttachButtonClickHandler(btn)
-			SetButtonNc42(btn)
+			ButtonNc42 = btn
 			btn = GetButtonNc47()
 			AttachButtonClickHandler(btn)
-			SetButtonNc47(btn)
-			btn = GetButton25()
+			ButtonNc47 = btn
+			btn = Button25
 			AttachButtonClickHandler(btn)
-			SetButton27(btn)
-			btn = GetButton48()
+			Button27 = btn
+			btn = Button48
 			AttachButtonClickHandler(btn)
-			SetButton48(btn)
-			btn = GetButton17()
+			Button48 = btn
+			btn = Button17
 			AttachButtonClickHandler(btn)
-			SetButton15(btn)
-			btn = GetButton46()
+			Button15 = btn
+			btn = Button46
 			AttachButtonClickHandler(btn)
-			SetButton46(btn)
+			Button46 = btn
 			btn = GetButtonControl30()
 			AttachButtonClickHandler(btn)
-			SetButtonControl31(btn)
+			ButtonControl31 = btn
 			btn = GetButton6()
 			AttachButtonClickHandler(btn)
-			SetButton62(btn)
-			btn = GetButtonControl28()
+			Button62 = btn
+			btn = ButtonControl28
 			AttachButtonClickHandler(btn)
-			SetButtonControl29(btn)
-			btn = GetButton52()
+			ButtonControl29 = btn
+			btn = Button52
 			AttachButtonClickHandler(btn)
-			SetButton5(btn)
+			Button5 = btn
 			btn = GetButtonNC2()
 			AttachButtonClickHandler(btn)
-			SetButtonNC2(btn)
+			ButtonNC2 = btn
 			btn = GetButtonControl78()
 			AttachButtonClickHandler(btn)
-			SetButtonControl79(btn)
-			btn = GetButtonNC1()
+			ButtonControl79 = btn
+			btn = ButtonNC1
 			AttachButtonClickHandler(btn)
-			SetButtonNC1(btn)
-			btn = GetButtonControl74()
+			ButtonNC1 = btn
+			btn = ButtonControl74
 			AttachButtonClickHandler(btn)
-			SetButtonControl75(btn)
+			ButtonControl75 = btn
 
 			' Example data
 
 			spn = GetSpinBox46()
 			SetClampedSpinBoxValue(spn, _histogram.Ex.NumGroups)
-			SetSpinBox46(spn)
+			SpinBox46 = spn
 			spn = GetSpinBox45()
 			SetClampedSpinBoxValue(spn, _histogram.Ex.NumPointsPerGroup)
-			SetSpinBox45(spn)
+			SpinBox45 = spn
 			exampleRangeList = StringTable.ReadString(60213)
 			cbo = GetComboBox41()
 			SetComboBoxText(cbo, exampleRangeList, CStr(_histogram.Ex.XMin))
-			SetComboBox41(cbo)
+			ComboBox41 = cbo
 			cbo = GetComboBox40()
 			SetComboBoxText(cbo, exampleRangeList, CStr(_histogram.Ex.XMax))
-			SetComboBox40(cbo)
-			chk = GetCheckBox322()
+			ComboBox40 = cbo
+			chk = CheckBox322
 			SyncCheckBoxState(chk, _histogram.Ex.XIntsOnly)
-			SetCheckBox32(chk)
+			CheckBox32 = chk
 
-			btn = GetButton30()
+			btn = Button30
 			AttachButtonClickHandler(btn)
-			SetButton302(btn)
-			btn = GetButton34()
+			Button302 = btn
+			btn = Button34
 			AttachButtonClickHandler(btn)
-			SetButton34(btn)
-			btn = GetButton33()
+			Button34 = btn
+			btn = Button33
 			AttachButtonClickHandler(btn)
-			SetButton33(btn)
+			Button33 = btn
 			btn = GetButton42()
 			AttachButtonClickHandler(btn)
-			SetButton4(btn)
-			btn = GetButton32()
+			Button4 = btn
+			btn = Button32
 			AttachButtonClickHandler(btn)
-			SetButton32(btn)
+			Button32 = btn
 			btn = GetButtonControl48()
 			AttachButtonClickHandler(btn)
-			SetButtonControl49(btn)
-			btn = GetButtonControl46()
+			ButtonControl49 = btn
+			btn = ButtonControl46
 			AttachButtonClickHandler(btn)
-			SetButtonControl47(btn)
+			ButtonControl47 = btn
 
 			spn = GetSpinBoxNc32()
 			SetClampedSpinBoxValue(spn, _histogram.Legend.Transparency)
-			SetSpinBoxNc32(spn)
+			SpinBoxNc32 = spn
 
 			' Legend layout
 
@@ -950,47 +950,47 @@ Namespace ZENDEZO
 
 			cbo = GetComboBox1()
 			SetComboBoxIndexValue(cbo, symbolDisplayList, _histogram.Legend.GLabSymDisplayType)
-			SetComboBox12(cbo)
+			ComboBox12 = cbo
 			cbo = GetComboBox2()
 			SetComboBoxIndexValue(cbo, symbolSizeList, _histogram.Legend.GLabUseActualSymSize)
-			SetComboBox23(cbo)
+			ComboBox23 = cbo
 			cbo = GetComboBox53()
 			SetComboBoxIndexValue(cbo, labelOrderList, _histogram.Legend.TLab(1).LabelOrder)
-			SetComboBox53(cbo)
+			ComboBox53 = cbo
 			txt = GetTextBox1()
 			SetTextBoxValue(1, txt, _histogram.Legend.TLab(1).CombiningText)
-			SetTextBox1(txt)
+			TextBox1 = txt
 			cbo = GetComboBox21()
 			SetComboBoxIndexValue(cbo, numColumnsList, _histogram.Legend.NumColumns)
-			SetComboBox21(cbo)
+			ComboBox21 = cbo
 			cbo = GetComboBox222()
 			SetComboBoxIndexValue(cbo, entryDirectionList, _histogram.Legend.EntryDirection)
-			SetComboBox222(cbo)
+			ComboBox222 = cbo
 			cbo = GetComboBox()
 			SetComboBoxIndexValue(cbo, vertSpacingList, _histogram.Legend.VertSpacingType)
-			SetComboBox(cbo)
+			ComboBox = cbo
 			cbo = GetComboBoxControl26()
 			SetComboBoxIndexValue(cbo, colorSourceList, _histogram.Legend.TLabColorSource)
-			SetComboBoxControl27(cbo)
+			ComboBoxControl27 = cbo
 			cbo = GetComboBoxControl18()
 			SetComboBoxIndexValue(cbo, widthSourceList, _histogram.Legend.TLabWidthSource)
-			SetComboBoxControl19(cbo)
+			ComboBoxControl19 = cbo
 			cbo = GetComboBox33()
 			SetComboBoxIndexValue(cbo, groupColorList, _histogram.Legend.GLabColorSource)
-			SetComboBox3(cbo)
+			ComboBox3 = cbo
 			cbo = GetComboBox42()
 			SetComboBoxIndexValue(cbo, showSymbolsList, _histogram.Legend.TLab(1).ShowSymbols)
-			SetComboBox42(cbo)
+			ComboBox42 = cbo
 			cbo = GetComboBoxNC1()
 			SetComboBoxIndexValue(cbo, colorSourceList, _histogram.Legend.VLabColorSource)
-			SetComboBoxNC1(cbo)
+			ComboBoxNC1 = cbo
 			cbo = GetComboBoxControl106()
 			SetComboBoxIndexValue(cbo, widthSourceList, _histogram.Legend.VLabWidthSource)
-			SetComboBoxControl107(cbo)
+			ComboBoxControl107 = cbo
 			printWhenList = StringTable.ReadString(61312)
 			cbo = GetComboBoxThree()
 			SetComboBoxIndexValue(cbo, printWhenList, _histogram.Legend.ActiveOnlyIfMultiGroups)
-			SetComboBoxThree(cbo)
+			ComboBoxThree = cbo
 
 			If _histogram.Legend.TLabWidthSource = 0 Then
 				GetPanelControl06().Enabled = False
@@ -1005,142 +1005,142 @@ Namespace ZENDEZO
 
 			spn = GetSpinBox2()
 			SetClampedSpinBoxValue(spn, _histogram.Legend.TLab(1).VerticalSpace)
-			SetSpinBox23(spn)
+			SpinBox23 = spn
 			spn = GetSpinBoxControl56()
 			SetClampedSpinBoxValue(spn, _histogram.Legend.VLab(1).VerticalSpace)
-			SetSpinBoxControl57(spn)
+			SpinBoxControl57 = spn
 			spn = GetSpinBoxControl08()
 			SetClampedSpinBoxValue(spn, _histogram.Legend.TLab(0).Width)
-			SetSpinBoxControl09(spn)
+			SpinBoxControl09 = spn
 			spn = GetSpinBox43()
 			SetClampedSpinBoxValue(spn, _histogram.Legend.TLab(1).Width)
-			SetSpinBox4(spn)
+			SpinBox4 = spn
 			spn = GetSpinBoxControl12()
 			SetClampedSpinBoxValue(spn, _histogram.Legend.TLab(0).Length)
-			SetSpinBoxControl13(spn)
+			SpinBoxControl13 = spn
 			spn = GetSpinBox32()
 			SetClampedSpinBoxValue(spn, _histogram.Legend.TLab(1).Length)
-			SetSpinBox32(spn)
+			SpinBox32 = spn
 			spn = GetSpinBoxControl96()
 			SetClampedSpinBoxValue(spn, _histogram.Legend.VLab(0).Width)
-			SetSpinBoxControl97(spn)
+			SpinBoxControl97 = spn
 			spn = GetSpinBoxControl100()
 			SetClampedSpinBoxValue(spn, _histogram.Legend.VLab(0).Length)
-			SetSpinBoxControl101(spn)
+			SpinBoxControl101 = spn
 			spn = GetSpinBoxControl70()
 			SetClampedSpinBoxValue(spn, _histogram.Legend.VLab(1).Width)
-			SetSpinBoxControl71(spn)
+			SpinBoxControl71 = spn
 			spn = GetSpinBoxControl66()
 			SetClampedSpinBoxValue(spn, _histogram.Legend.VLab(1).Length)
-			SetSpinBoxControl67(spn)
+			SpinBoxControl67 = spn
 
 			txt = GetTextBox2()
 			SetTextBoxValue(1, txt, _histogram.Legend.TLab(1).Title.Text)
-			SetTextBox2(txt)
+			TextBox2 = txt
 			txt = GetTextBoxControl50()
 			SetTextBoxValue(1, txt, _histogram.Legend.VLab(1).Title.Text)
-			SetTextBoxControl51(txt)
+			TextBoxControl51 = txt
 			textList = StringTable.ReadString(207021)
 			cbo = GetComboBox6()
 			SetComboBoxText(cbo, textList, _histogram.Legend.TLab(1).TxT.Text)
-			SetComboBox6(cbo)
+			ComboBox6 = cbo
 			txt = GetTextBoxControl62()
 			SetTextBoxValue(1, txt, _histogram.Legend.VLab(1).TxT.Text)
-			SetTextBoxControl63(txt)
+			TextBoxControl63 = txt
 
-			chk = GetCheckBox2()
-			pnl2 = GetPanel7()
+			chk = CheckBox2
+			pnl2 = Panel7
 			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.TLab(1).ShowByGroups)
-			SetPanel7(pnl2)
-			SetCheckBox2(chk)
-			chk = GetCheckBox93()
-			pnl2 = GetPanel144()
+			Panel7 = pnl2
+			CheckBox2 = chk
+			chk = CheckBox93
+			pnl2 = Panel144
 			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.TLab(1).CustomFont)
-			SetPanel144(pnl2)
-			SetCheckBoxControl01(chk)
-			chk = GetCheckBox83()
-			pnl2 = GetPanel13()
+			Panel144 = pnl2
+			CheckBoxControl01 = chk
+			chk = CheckBox83
+			pnl2 = Panel13
 			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.TLab(1).CustomLayout)
-			SetPanel13(pnl2)
-			SetCheckBox82(chk)
-			chk = GetCheckBox73()
-			pnl2 = GetPanel122()
+			Panel13 = pnl2
+			CheckBox82 = chk
+			chk = CheckBox73
+			pnl2 = Panel122
 			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.TLab(1).CustomWidth)
-			SetPanel123(pnl2)
-			SetCheckBox73(chk)
-			chk = GetCheckBox63()
-			pnl2 = GetPanel113()
+			Panel123 = pnl2
+			CheckBox73 = chk
+			chk = CheckBox63
+			pnl2 = Panel113
 			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.TLab(1).CustomLength)
-			SetPanel113(pnl2)
-			SetCheckBox6(chk)
-			chk = GetCheckBoxControl88()
-			pnl2 = GetPanelControl76()
+			Panel113 = pnl2
+			CheckBox6 = chk
+			chk = CheckBoxControl88
+			pnl2 = PanelControl76
 			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.VLab(1).CustomFont)
-			SetPanelControl77(pnl2)
-			SetCheckBoxControl89(chk)
-			chk = GetCheckBoxControl86()
-			pnl2 = GetPanelControl72()
+			PanelControl77 = pnl2
+			CheckBoxControl89 = chk
+			chk = CheckBoxControl86
+			pnl2 = PanelControl72
 			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.VLab(1).CustomLayout)
-			SetPanelControl73(pnl2)
-			SetCheckBoxControl87(chk)
-			chk = GetCheckBoxControl84()
-			pnl2 = GetPanelControl68()
+			PanelControl73 = pnl2
+			CheckBoxControl87 = chk
+			chk = CheckBoxControl84
+			pnl2 = PanelControl68
 			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.VLab(1).CustomWidth)
-			SetPanelControl69(pnl2)
-			SetCheckBoxControl85(chk)
-			chk = GetCheckBoxControl82()
-			pnl2 = GetPanelControl64()
+			PanelControl69 = pnl2
+			CheckBoxControl85 = chk
+			chk = CheckBoxControl82
+			pnl2 = PanelControl64
 			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.VLab(1).CustomLength)
-			SetPanelControl65(pnl2)
-			SetCheckBoxControl83(chk)
+			PanelControl65 = pnl2
+			CheckBoxControl83 = chk
 
 			' Legend margins
 
 			spn = GetSpinBox132()
 			SetClampedSpinBoxValue(spn, _histogram.Legend.MarginInside(0))
-			SetSpinBox132(spn)
+			SpinBox132 = spn
 			spn = GetSpinBox09()
 			SetClampedSpinBoxValue(spn, _histogram.Legend.MarginInside(1))
-			SetSpinBox09(spn)
+			SpinBox09 = spn
 			spn = GetSpinBox10()
 			SetClampedSpinBoxValue(spn, _histogram.Legend.MarginInside(2))
-			SetSpinBox10(spn)
+			SpinBox10 = spn
 			spn = GetSpinBox08()
 			SetClampedSpinBoxValue(spn, _histogram.Legend.MarginInside(3))
-			SetSpinBox08(spn)
+			SpinBox08 = spn
 			spn = GetSpinBox16()
 			SetClampedSpinBoxValue(spn, _histogram.Legend.MarginInsideBetweenColumns)
-			SetSpinBox16(spn)
+			SpinBox16 = spn
 			spn = GetSpinBox122()
 			SetClampedSpinBoxValue(spn, _histogram.Legend.MarginInsideBetweenSymText)
-			SetSpinBox12(spn)
+			SpinBox12 = spn
 			spn = GetSpinBox11()
 			SetClampedSpinBoxValue(spn, _histogram.Legend.MarginBetweenRowSections)
-			SetSpinBox11(spn)
+			SpinBox11 = spn
 			spn = GetSpinBox4()
 			SetClampedSpinBoxValue(spn, _histogram.Legend.Margin(0))
-			SetSpinBox43(spn)
+			SpinBox43 = spn
 			spn = GetSpinBox3()
 			SetClampedSpinBoxValue(spn, _histogram.Legend.Margin(1))
-			SetSpinBox33(spn)
+			SpinBox33 = spn
 			spn = GetSpinBox23()
 			SetClampedSpinBoxValue(spn, _histogram.Legend.Margin(2))
-			SetSpinBox22(spn)
+			SpinBox22 = spn
 			spn = GetSpinBox52()
 			SetClampedSpinBoxValue(spn, _histogram.Legend.Margin(3))
-			SetSpinBox5(spn)
+			SpinBox5 = spn
 			spn = GetSpinBox6()
 			SetClampedSpinBoxValue(spn, _histogram.Legend.SpacingAfter)
-			SetSpinBox6(spn)
+			SpinBox6 = spn
 			spn = GetSpinBox01()
 			SetClampedSpinBoxValue(spn, _histogram.Legend.SpacingBefore)
-			SetSpinBox01(spn)
+			SpinBox01 = spn
 			spn = GetSpinBox1()
 			SetClampedSpinBoxValue(spn, _histogram.Legend.ShiftV)
-			SetSpinBox14(spn)
+			SpinBox14 = spn
 			spn = GetSpinBoxNc52()
 			SetClampedSpinBoxValue(spn, _histogram.Legend.ShiftH)
-			SetSpinBoxNc52(spn)
+			SpinBoxNc52 = spn
 
 			RefreshLineList()
 
@@ -1148,113 +1148,113 @@ Namespace ZENDEZO
 
 			btn = GetButton22()
 			AttachButtonClickHandler(btn)
-			SetButton22(btn)
+			Button22 = btn
 			btn = GetButton20()
 			AttachButtonClickHandler(btn)
-			SetButton20(btn)
+			Button20 = btn
 
 			txt = GetTextBoxNC4()
 			SetTextBoxValue(0, txt, "")
-			SetTextBoxNC4(txt)
+			TextBoxNC4 = txt
 			txt = GetTextBoxNC3()
 			SetTextBoxValue(0, txt, "")
-			SetTextBoxNC3(txt)
+			TextBoxNC3 = txt
 			txt = GetTextBoxNC2()
 			SetTextBoxValue(0, txt, "")
-			SetTextBoxNC2(txt)
+			TextBoxNC2 = txt
 			txt = GetTextBoxNC1()
 			SetTextBoxValue(0, txt, "")
-			SetTextBoxNC1(txt)
+			TextBoxNC1 = txt
 
 			' Lines
 
 			PopulateLineList(0)
 			splitBtn = GetSplitButton13()
 			InitLineGroupsSplitButton(splitBtn, _histogram.Line(1).Line)
-			SetSplitButton14(splitBtn)
+			SplitButton14 = splitBtn
 
 			' Grid lines
 
-			chk = GetCheckBox53()
-			pnl2 = GetPanelNc04()
+			chk = CheckBox53
+			pnl2 = PanelNc04
 			SyncCheckBoxPanel(chk, pnl2, _histogram.Axis(0).GridMajor.Active)
-			SetPanelNc04(pnl2)
-			SetCheckBox532(chk)
-			chk = GetCheckBox49()
-			pnl2 = GetPanelNc01()
+			PanelNc04 = pnl2
+			CheckBox532 = chk
+			chk = CheckBox49
+			pnl2 = PanelNc01
 			SyncCheckBoxPanel(chk, pnl2, _histogram.Axis(0).GridMinor.Active)
-			SetPanelNc01(pnl2)
-			SetCheckBox49(chk)
-			chk = GetCheckBox54()
-			pnl2 = GetPanel50()
+			PanelNc01 = pnl2
+			CheckBox49 = chk
+			chk = CheckBox54
+			pnl2 = Panel50
 			SyncCheckBoxPanel(chk, pnl2, _histogram.GridLine1(1).Active)
-			SetPanel50(pnl2)
-			SetCheckBox54(chk)
-			chk = GetCheckBoxNc03()
-			pnl2 = GetPanel45()
+			Panel50 = pnl2
+			CheckBox54 = chk
+			chk = CheckBoxNc03
+			pnl2 = Panel45
 			SyncCheckBoxPanel(chk, pnl2, _histogram.GridLine2(1).Active)
-			SetPanel452(pnl2)
-			SetCheckBoxNc03(chk)
-			chk = GetCheckBoxNc18()
-			pnl2 = GetPanelNc20()
+			Panel452 = pnl2
+			CheckBoxNc03 = chk
+			chk = CheckBoxNc18
+			pnl2 = PanelNC20
 			SyncCheckBoxPanel(chk, pnl2, _histogram.Axis(3).GridMajor.Active)
-			SetPanelNc20(pnl2)
-			SetCheckBoxNc18(chk)
-			chk = GetCheckBoxNc08()
-			pnl2 = GetPanelNc12()
+			PanelNC20 = pnl2
+			CheckBoxNc18 = chk
+			chk = CheckBoxNc08
+			pnl2 = PanelNC12
 			SyncCheckBoxPanel(chk, pnl2, _histogram.Axis(3).GridMinor.Active)
-			SetPanelNc12(pnl2)
-			SetCheckBoxNc08(chk)
-			chk = GetCheckBoxNc17()
-			pnl2 = GetPanelNc14()
+			PanelNC12 = pnl2
+			CheckBoxNc08 = chk
+			chk = CheckBoxNc17
+			pnl2 = panelNC14
 			SyncCheckBoxPanel(chk, pnl2, _histogram.GridLine1(0).Active)
-			SetPanelNc14(pnl2)
-			SetCheckBoxNc17(chk)
-			chk = GetCheckBoxNc19()
-			pnl2 = GetPanelNc09()
+			panelNC14 = pnl2
+			CheckBoxNc17 = chk
+			chk = CheckBoxNc19
+			pnl2 = PanelNc09
 			SyncCheckBoxPanel(chk, pnl2, _histogram.GridLine2(0).Active)
-			SetPanelNc09(pnl2)
-			SetCheckBoxNc19(chk)
+			PanelNc09 = pnl2
+			CheckBoxNc19 = chk
 
 			splitBtn = GetSplitButton05()
 			InitLineGroupsSplitButton(splitBtn, _histogram.Axis(0).GridMajor.Line)
-			SetSplitButton05(splitBtn)
+			SplitButton05 = splitBtn
 			splitBtn = GetSplitButton02()
 			InitLineGroupsSplitButton(splitBtn, _histogram.Axis(0).GridMinor.Line)
-			SetSplitButton02(splitBtn)
+			SplitButton02 = splitBtn
 			splitBtn = GetSplitButton51()
 			InitLineGroupsSplitButton(splitBtn, _histogram.GridLine1(1).Line)
-			SetSplitButton51(splitBtn)
+			SplitButton51 = splitBtn
 			splitBtn = GetSplitButton46()
 			InitLineGroupsSplitButton(splitBtn, _histogram.GridLine2(1).Line)
-			SetSplitButton46(splitBtn)
+			SplitButton46 = splitBtn
 			splitBtn = GetSplitButton21()
 			InitLineGroupsSplitButton(splitBtn, _histogram.Axis(3).GridMajor.Line)
-			SetSplitButton21(splitBtn)
+			SplitButton21 = splitBtn
 			splitBtn = GetSplitButton132()
 			InitLineGroupsSplitButton(splitBtn, _histogram.Axis(3).GridMinor.Line)
-			SetSplitButton13(splitBtn)
+			SplitButton13 = splitBtn
 			splitBtn = GetSplitButton15()
 			InitLineGroupsSplitButton(splitBtn, _histogram.GridLine1(0).Line)
-			SetSplitButton15(splitBtn)
+			SplitButton15 = splitBtn
 			splitBtn = GetSplitButton10()
 			InitLineGroupsSplitButton(splitBtn, _histogram.GridLine2(0).Line)
-			SetSplitButton10(splitBtn)
+			SplitButton10 = splitBtn
 
 			' Borders of the density trace, frequency polygon, normal curve and mean line
 
 			splitBtn = GetSplitButton4()
 			InitLineGroupsSplitButton(splitBtn, _histogram.DTraceLine.Border.Line)
-			SetSplitButton4(splitBtn)
+			SplitButton4 = splitBtn
 			splitBtn = GetSplitButton8()
 			InitLineGroupsSplitButton(splitBtn, _histogram.FreqPoly.Border.Line)
-			SetSplitButton8(splitBtn)
+			SplitButton8 = splitBtn
 			splitBtn = GetSplitButton6()
 			InitLineGroupsSplitButton(splitBtn, _histogram.Normal.Border.Line)
-			SetSplitButton6(splitBtn)
+			SplitButton6 = splitBtn
 			splitBtn = GetSplitButton9()
 			InitLineGroupsSplitButton(splitBtn, _histogram.MeanLineHort.Border.Line)
-			SetSplitButton9(splitBtn)
+			SplitButton9 = splitBtn
 
 			UpdateBinTypeControls()
 
@@ -1262,13 +1262,13 @@ Namespace ZENDEZO
 
 			Dim isCollapsed As Boolean = GlobalSettings.PlotWidth = 1
 			btn = GetPrimaryButton()
-			pnl2 = GetCurvedPanel()
-			pnl = GetTitlePanel()
-			splitCtl = GetSplitContainer53()
+			pnl2 = CurvedPanel
+			pnl = TitlePanel
+			splitCtl = SplitContainer53
 			ChartHelpers.TogglePanelCollapse(isCollapsed, btn, pnl2, pnl, splitCtl)
-			SetSplitContainer53(splitCtl)
-			SetTitlePanel(pnl)
-			SetCurvedPanel(pnl2)
+			SplitContainer53 = splitCtl
+			TitlePanel = pnl
+			CurvedPanel = pnl2
 			SetPrimaryButton(btn)
 
 			Select Case GlobalSettings.PlotWidth

@@ -214,7 +214,7 @@ Partial Public NotInheritable Class HistogramFrm
                 _exGroupsChanged = 0
             End If
             _intSetting27 = 0
-            Dim Worker As BackgroundWorker = GetHistogramWorker()
+            Dim Worker As BackgroundWorker = HistogramWorker
             ' The worker receives the histogram at index 0 and the scatter plot at index 1.
             Dim Args(1) As Object
             Args(0) = _histogram

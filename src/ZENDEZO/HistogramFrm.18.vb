@@ -20,7 +20,7 @@ Partial Public NotInheritable Class HistogramFrm
                             If objControl IsNot _orangeButton And objControl.Visible AndAlso TypeOf (objControl) Is ButtonOrange Then
                                 ' The button above must end within one heading-line height of this
                                 ' button's top. The first match in Controls order wins.
-                                If objControl.Bottom <= _orangeButton.Top And objControl.Bottom >= _orangeButton.Top - GetHeadingLineOne().Height Then
+                                If objControl.Bottom <= _orangeButton.Top And objControl.Bottom >= _orangeButton.Top - HeadingLineOne.Height Then
                                     OnButtonMouseDown(objControl, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
                                     objControl.Focus()
                                     Exit For
@@ -34,7 +34,7 @@ Partial Public NotInheritable Class HistogramFrm
                             If objControl IsNot _orangeButton And objControl.Visible AndAlso TypeOf (objControl) Is ButtonOrange Then
                                 ' The button below must start within one heading-line height of
                                 ' this button's bottom.
-                                If objControl.Top >= _orangeButton.Bottom And objControl.Top <= _orangeButton.Bottom + GetHeadingLineOne().Height Then
+                                If objControl.Top >= _orangeButton.Bottom And objControl.Top <= _orangeButton.Bottom + HeadingLineOne.Height Then
                                     OnButtonMouseDown(objControl, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
                                     objControl.Focus()
                                     Exit For
@@ -50,7 +50,7 @@ Partial Public NotInheritable Class HistogramFrm
         ElseIf keyData = Keys.Tab And GetPrimaryButton().Focused Then
             ' With PlotWidth 0, Tab from the primary button goes straight to the close button.
             If GlobalSettings.PlotWidth = 0 Then
-                GetCloseButton().Focus()  ' Have to use this because pressing tab yourself will put the focus on the first button
+                CloseButton.Focus()  ' Have to use this because pressing tab yourself will put the focus on the first button
                 handled = True
             End If
         End If
@@ -73,15 +73,15 @@ Partial Public NotInheritable Class HistogramFrm
     Private Sub HandleMouseClick(ByVal sender As Object, ByVal e As MouseEventArgs)
         If e.Button = MouseButtons.Left Then
             Dim button As Button = GetPrimaryButton()
-            Dim curvedPanel As Panel = GetCurvedPanel()
-            Dim titlePanel As Panel = GetTitlePanel()
-            Dim splitter As SplitContainer = GetSplitContainer53()
+            Dim curvedPanel As Panel = CurvedPanel
+            Dim titlePanel As Panel = TitlePanel
+            Dim splitter As SplitContainer = SplitContainer53
             ' The panels collapse or expand according to whether PlotWidth is 0. The changed
             ' controls are then written back through their setters.
             ChartHelpers.TogglePanelCollapse(GlobalSettings.PlotWidth = 0, button, curvedPanel, titlePanel, splitter)
-            SetSplitContainer53(splitter)
-            SetTitlePanel(DirectCast(titlePanel, PanelNC))
-            SetCurvedPanel(DirectCast(curvedPanel, PanelCurvedNC))
+            SplitContainer53 = splitter
+            TitlePanel = DirectCast(titlePanel, PanelNC)
+            CurvedPanel = DirectCast(curvedPanel, PanelCurvedNC)
             SetPrimaryButton(DirectCast(button, ButtonNC))
         End If
     End Sub
@@ -110,16 +110,16 @@ Partial Public NotInheritable Class HistogramFrm
     End Sub
 
     Private Sub ForwardClickToButton(ByVal sender As Object, ByVal e As EventArgs)
-        GetButtonOne().PerformClick()
+        ButtonOne.PerformClick()
     End Sub
 
     Private Sub UpdatePictureFromCheckBox(ByVal sender As Object, ByVal e As EventArgs)
         ' The picture mode changes only while _boolSetting3 is set.
         If _boolSetting3 Then
-            Dim showLabels As Boolean = GetShowLabelsCheckBox().Checked
-            Dim picture As PictureBox = GetChartPictureBox()
+            Dim showLabels As Boolean = ShowLabelsCheckBox.Checked
+            Dim picture As PictureBox = ChartPictureBox
             ChartHelpers.ApplyPictureDisplayMode(showLabels, picture, 0)
-            SetChartPictureBox(DirectCast(picture, PictureBoxNC))
+            ChartPictureBox = DirectCast(picture, PictureBoxNC)
         End If
     End Sub
 
@@ -132,9 +132,9 @@ Partial Public NotInheritable Class HistogramFrm
         ' other type changes nothing.
         Select Case ScatterPlot.ScatterParms.GraphicsInitType
             Case 0, 1
-                GlobalSettings.IsPrinting = GetCancelInteractiveCheckBox().Checked
+                GlobalSettings.IsPrinting = CancelInteractiveCheckBox.Checked
             Case 2
-                GlobalSettings.IsSaved = GetCancelInteractiveCheckBox().Checked
+                GlobalSettings.IsSaved = CancelInteractiveCheckBox.Checked
         End Select
     End Sub
 End Class

@@ -27,11 +27,11 @@ Partial Public Class HistogramFrm
 				' text-button editors 1 to 40, tick marks 201 to 208, axes 217 to 220, formats 230
 				' to 233, and borders and comments 314 to 321.
 				_intSetting3 = 101 : Reporting.LineStyleEditor.EditTextLine(2, 0, Reporting.ResourceStrings.ReadString(47473), _histogram.Labs.Title1(2), _formTypeCode)
-			Case GetButton3.Name
+			Case Button3.Name
 				_intSetting3 = 102 : Reporting.LineStyleEditor.EditTextLine(2, 0, Reporting.ResourceStrings.ReadString(47510), _histogram.Labs.Title2(2), _formTypeCode)
-			Case GetButton5.Name
+			Case Button5.Name
 				_intSetting3 = 103 : Reporting.LineStyleEditor.EditTextLine(3, 0, Reporting.ResourceStrings.ReadString(47547), _histogram.Labs.Title1(3), _formTypeCode)
-			Case GetButton14.Name
+			Case Button14.Name
 				_intSetting3 = 104 : Reporting.LineStyleEditor.EditTextLine(3, 0, Reporting.ResourceStrings.ReadString(47590), _histogram.Labs.Title2(3), _formTypeCode)
 				
 			Case NcButton5.Name
@@ -43,9 +43,9 @@ Partial Public Class HistogramFrm
 			Case NcButton1.Name
 				_intSetting3 = 108 : Reporting.LineStyleEditor.EditTextLine(1, 1, Reporting.ResourceStrings.ReadString(47752), _histogram.Labs.Title2(1), _formTypeCode)
 				
-			Case GetButton26.Name
+			Case Button26.Name
 				_intSetting3 = 109 : Reporting.LineStyleEditor.EditTextLine(0, 2, Reporting.ResourceStrings.ReadString(47793), _histogram.Axis(0).Label, _formTypeCode)
-			Case GetButton21.Name
+			Case Button21.Name
 				_intSetting3 = 110 : Reporting.LineStyleEditor.EditTextLine(1, 2, Reporting.ResourceStrings.ReadString(47838), _histogram.Axis(1).Label, _formTypeCode)
 				
 			Case Button3.Name
@@ -57,14 +57,14 @@ Partial Public Class HistogramFrm
 				_intSetting3 = 113 : Reporting.LineStyleEditor.EditTextLine(0, 13, Reporting.ResourceStrings.ReadString(47977), _histogram.Axis(0).Ref.Label, _formTypeCode)
 			Case Button13.Name
 				_intSetting3 = 114 : Reporting.LineStyleEditor.EditTextLine(1, 13, Reporting.ResourceStrings.ReadString(48032), _histogram.Axis(1).Ref.Label, _formTypeCode)
-			Case GetButton11.Name
+			Case Button11.Name
 				_intSetting3 = 115 : Reporting.LineStyleEditor.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(48089), _histogram.Axis(2).Ref.Label, _formTypeCode)
-			Case GetButton142.Name
+			Case Button142.Name
 				_intSetting3 = 116 : Reporting.LineStyleEditor.EditTextLine(3, 3, Reporting.ResourceStrings.ReadString(48142), _histogram.Axis(3).Ref.Label, _formTypeCode)
 				
-			Case GetButtonNc40.Name
+			Case ButtonNc40.Name
 				_intSetting3 = 117 : Reporting.LineStyleEditor.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(48201), _histogram.Legend.Label, _formTypeCode)
-			Case GetButtonNc45.Name
+			Case ButtonNc45.Name
 				_intSetting3 = 118 : Reporting.LineStyleEditor.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(48244), _histogram.Legend.Label2, _formTypeCode)
 				
 			Case NcButton10.Name
@@ -151,11 +151,11 @@ Partial Public Class HistogramFrm
 				i = _tLabIndexes(GetCheckedListBox1.SelectedIndex + 1)
 				Reporting.LineStyleEditor.EditTextButton(GetButton6, _histogram.Legend.TLab(i).TxT, Reporting.ResourceStrings.ReadString(206346) & _stringArray4(i) & Reporting.ResourceStrings.ReadString(49844), _formTypeCode)
 				
-			Case GetButtonControl28.Name
+			Case ButtonControl28.Name
 				_intSetting3 = 24
 				Reporting.LineStyleEditor.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(206389), _histogram.Legend.TLab(0).TxT, _formTypeCode)
 				
-			Case GetButton52.Name
+			Case Button52.Name
 				_intSetting3 = 25
 				j = _tLabIndexes(GetCheckedListBox1.SelectedIndex + 1)
 				Reporting.LineStyleEditor.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(206346) & _stringArray4(j) & Reporting.ResourceStrings.ReadString(49903), _histogram.Legend.TLab(j).TxT, _formTypeCode)
@@ -171,11 +171,11 @@ Partial Public Class HistogramFrm
 				m = _vLabIndexes(GetCheckedListBoxControl40.SelectedIndex + 1)
 				Reporting.LineStyleEditor.EditTextButton(GetButtonControl78, _histogram.Legend.VLab(m).TxT, Reporting.ResourceStrings.ReadString(50023) & m.ToString & Reporting.ResourceStrings.ReadString(49767), _formTypeCode)
 				
-			Case GetButtonNC1.Name
+			Case ButtonNC1.Name
 				_intSetting3 = 28
 				Reporting.LineStyleEditor.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(50060), _histogram.Legend.VLab(0).TxT, _formTypeCode)
 				
-			Case GetButtonControl74.Name
+			Case ButtonControl74.Name
 				_intSetting3 = 29
 				n = _vLabIndexes(GetCheckedListBoxControl40.SelectedIndex + 1)
 				Reporting.LineStyleEditor.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(50023) & n.ToString & Reporting.ResourceStrings.ReadString(49740), _histogram.Legend.VLab(n).TxT, _formTypeCode)
@@ -185,7 +185,7 @@ Partial Public Class HistogramFrm
 				o = _tLabIndexes(GetCheckedListBox1.SelectedIndex + 1)
 				Reporting.LineStyleEditor.EditTextButton(GetButton42, _histogram.Legend.TLab(o).Title, Reporting.ResourceStrings.ReadString(50430), _formTypeCode)
 				
-			Case GetButton32.Name
+			Case Button32.Name
 				_intSetting3 = 38
 				r = _tLabIndexes(GetCheckedListBox1.SelectedIndex + 1)
 				Reporting.LineStyleEditor.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(206454) & r.ToString & Reporting.ResourceStrings.ReadString(50403), _histogram.Legend.TLab(r).Title, _formTypeCode)
@@ -195,7 +195,7 @@ Partial Public Class HistogramFrm
 				x = _vLabIndexes(GetCheckedListBoxControl40.SelectedIndex + 1)
 				Reporting.LineStyleEditor.EditTextButton(GetButtonControl48, _histogram.Legend.VLab(x).Title, Reporting.ResourceStrings.ReadString(50526), _formTypeCode)
 				
-			Case GetButtonControl46.Name
+			Case ButtonControl46.Name
 				_intSetting3 = 40
 				y = _vLabIndexes(GetCheckedListBoxControl40.SelectedIndex + 1)
 				Reporting.LineStyleEditor.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(50619) & y.ToString & Reporting.ResourceStrings.ReadString(50403), _histogram.Legend.VLab(y).Title, _formTypeCode)
@@ -246,7 +246,7 @@ Partial Public Class HistogramFrm
 				Reporting.PlotFormFactory.ShowAxisExtendDialog(_histogram.Meta, Reporting.ResourceStrings.ReadString(51528), _formTypeCode)
 				
 			' Opens the same dialog as Button5 but records 220 instead of 219.
-			Case GetButton38.Name
+			Case Button38.Name
 				_intSetting3 = 220
 				Reporting.PlotFormFactory.ShowAxisExtendDialog(_histogram.Meta, Reporting.ResourceStrings.ReadString(51528), _formTypeCode)
 				
@@ -281,7 +281,7 @@ Partial Public Class HistogramFrm
 				_intSetting3 = 321
 				Reporting.LineStyleEditor.EditTextButton(GetButton06, _histogram.Labs.Comments(GetCheckedListBox2.SelectedIndex + 1), Reporting.ResourceStrings.ReadString(206505), _formTypeCode)
 				
-			Case GetButtonNC4.Name
+			Case ButtonNC4.Name
 				' The line array is used from index 1 to NumLines, so the count is raised before
 				' ReDim Preserve grows the array to the new upper bound.
 				_histogram.NumLines = _histogram.NumLines + 1
@@ -340,7 +340,7 @@ Partial Public Class HistogramFrm
 				PopulateLineList(_histogram.NumLines - 1)
 				PopulateLegendList2(_histogram.NumLines - 1)
 				
-			Case GetButtonNC3.Name
+			Case ButtonNC3.Name
 				l = GetCheckedListBox12.SelectedIndex + 1
 				If _histogram.NumLines > 1 And l >= 0 Then
 					' The same index is removed from both Line and the legend VLab array so the
@@ -351,7 +351,7 @@ Partial Public Class HistogramFrm
 					PopulateLegendList2(_histogram.NumLines - 1)
 				End If
 				
-			Case GetButtonNC6.Name
+			Case ButtonNC6.Name
 				_histogram.Labs.NumComments = _histogram.Labs.NumComments + 1
 				ReDim Preserve _histogram.Labs.Comments(_histogram.Labs.NumComments)
 				' The new comment copies the previous last comment, then has its offset, rotation
@@ -373,7 +373,7 @@ Partial Public Class HistogramFrm
 					
 				End With
 				
-			Case GetButtonNC5.Name
+			Case ButtonNC5.Name
 				WhichR = GetCheckedListBox2.SelectedIndex + 1
 				' At least one comment is always kept.
 				If _histogram.Labs.NumComments > 1 And WhichR >= 0 Then
@@ -381,7 +381,7 @@ Partial Public Class HistogramFrm
 					PopulateCommentList(WhichR - 1)
 				End If
 				
-			Case GetButton302.Name
+			Case Button302.Name
 				WhichR = GetCheckedListBox55.SelectedIndex + 1
 				' Row 1 is already at the top and 0 means nothing is selected. Neither case moves
 				' anything, so the redraw is skipped.
@@ -396,7 +396,7 @@ Partial Public Class HistogramFrm
 						ReservedIndexHandler(WhichR - 2)
 				End Select
 				
-			Case GetButton29.Name
+			Case Button29.Name
 				NumSymb = _histogram.NumSyms
 				WhichR = GetCheckedListBox55.SelectedIndex + 1
 				
@@ -413,29 +413,29 @@ Partial Public Class HistogramFrm
 						ReservedIndexHandler(WhichR)
 				End Select
 				
-			Case GetButton262.Name
+			Case Button262.Name
 				' Each horizontal border order is moved with a count of 1. The first argument
 				' distinguishes the two buttons.
 				Reporting.PlotRenderer3.ShiftSelectedItems(0, 1, _histogram.BorderOrderHort, GetListBox27, Dynamic_Renamed)
-			Case GetButton242.Name
+			Case Button242.Name
 				Reporting.PlotRenderer3.ShiftSelectedItems(1, 1, _histogram.BorderOrderHort, GetListBox27, Dynamic_Renamed)
 				
-			Case GetButton24.Name
+			Case Button24.Name
 				Reporting.PlotRenderer3.ShiftSelectedItems(0, _histogram.Legend.NumEntryOrder, _histogram.Legend.EntryOrder, GetListBox, Dynamic_Renamed)
-			Case GetButton1.Name
+			Case Button1.Name
 				Reporting.PlotRenderer3.ShiftSelectedItems(1, _histogram.Legend.NumEntryOrder, _histogram.Legend.EntryOrder, GetListBox, Dynamic_Renamed)
 				
-			Case GetButton23.Name
+			Case Button23.Name
 				Reporting.PlotRenderer3.ShiftSelectedItems(0, _histogram.NumOrder, _histogram.Order, GetListBox24, Dynamic_Renamed)
-			Case GetButton222.Name
+			Case Button222.Name
 				Reporting.PlotRenderer3.ShiftSelectedItems(1, _histogram.NumOrder, _histogram.Order, GetListBox24, Dynamic_Renamed)
 				
-			Case GetButton19.Name
+			Case Button19.Name
 				Reporting.PlotRenderer3.ShiftSelectedItems(2, _histogram.NumOrder, _histogram.Order, GetListBox24, Dynamic_Renamed)
-			Case GetButton18.Name
+			Case Button18.Name
 				Reporting.PlotRenderer3.ShiftSelectedItems(3, _histogram.NumOrder, _histogram.Order, GetListBox24, Dynamic_Renamed)
 				
-			Case GetButton30.Name
+			Case Button30.Name
 				' This only flags the groups as changed. _intSetting3 is left as it was, and the
 				' redraw still runs.
 				_exGroupsChanged = 1

@@ -35,14 +35,14 @@ Partial Public NotInheritable Class HistogramFrm
          Case GetComboBox22().Name
             _histogram.Axis(2 - 1).Label.Text = GetComboBox22().Text
 
-         Case get_ComboBox4().Name
-            _histogram.Axis(3 - 1).Label.Text = get_ComboBox4().Text
+         Case ComboBox4.Name
+            _histogram.Axis(3 - 1).Label.Text = ComboBox4.Text
 
-         Case get_ComboBox3().Name
-            _histogram.Axis(4 - 1).Label.Text = get_ComboBox3().Text
+         Case ComboBox3.Name
+            _histogram.Axis(4 - 1).Label.Text = ComboBox3.Text
 
-         Case get_NcComboBox5().Name
-            _histogram.Labs.Title1(2).Text = get_NcComboBox5().Text
+         Case NcComboBox5.Name
+            _histogram.Labs.Title1(2).Text = NcComboBox5.Text
 
          Case GetComboBox23().Name
             _histogram.Labs.Title2(2).Text = GetComboBox23().Text
@@ -53,17 +53,17 @@ Partial Public NotInheritable Class HistogramFrm
          Case GetComboBox12().Name
             _histogram.Labs.Title2(3).Text = GetComboBox12().Text
 
-         Case get_NcComboBox3().Name
-            _histogram.Labs.Title1(0).Text = get_NcComboBox3().Text
+         Case NcComboBox3.Name
+            _histogram.Labs.Title1(0).Text = NcComboBox3.Text
 
-         Case get_NcComboBox4().Name
-            _histogram.Labs.Title2(0).Text = get_NcComboBox4().Text
+         Case NcComboBox4.Name
+            _histogram.Labs.Title2(0).Text = NcComboBox4.Text
 
-         Case get_NcComboBox2().Name
-            _histogram.Labs.Title1(1).Text = get_NcComboBox2().Text
+         Case NcComboBox2.Name
+            _histogram.Labs.Title1(1).Text = NcComboBox2.Text
 
-         Case get_NcComboBox1().Name
-            _histogram.Labs.Title2(1).Text = get_NcComboBox1().Text
+         Case NcComboBox1.Name
+            _histogram.Labs.Title2(1).Text = NcComboBox1.Text
 
          Case GetComboBoxNc41().Name
             _histogram.Legend.Label.Text = GetComboBoxNc41().Text
@@ -77,13 +77,13 @@ Partial Public NotInheritable Class HistogramFrm
             _histogram.Axis(0).Ref.MaxHold = GetComboBox36().Text
             _histogram.Axis(1).Ref.MaxHold = _histogram.Axis(0).Ref.MaxHold
 
-         Case get_ComboBox5().Name
+         Case ComboBox5.Name
             ' Axes 3 and 2 share their reference values the same way axes 0 and 1 do.
-            _histogram.Axis(4 - 1).Ref.MaxHold = get_ComboBox5().Text
+            _histogram.Axis(4 - 1).Ref.MaxHold = ComboBox5.Text
             _histogram.Axis(4 - 2).Ref.MaxHold = _histogram.Axis(4 - 1).Ref.MaxHold
 
-         Case get_ComboBox6().Name
-            _histogram.Axis(4 - 1).Ref.MinHold = get_ComboBox6().Text
+         Case ComboBox6.Name
+            _histogram.Axis(4 - 1).Ref.MinHold = ComboBox6.Text
             _histogram.Axis(4 - 2).Ref.MinHold = _histogram.Axis(4 - 1).Ref.MinHold
 
          Case GetComboBox03().Name
@@ -102,12 +102,12 @@ Partial Public NotInheritable Class HistogramFrm
             _histogram.Axis(4 - 1).Ref.MinLineStr = GetComboBox5().Text
             _histogram.Axis(4 - 2).Ref.MinLineStr = _histogram.Axis(4 - 1).Ref.MinLineStr
 
-         Case get_ComboBox2().Name
+         Case ComboBox2.Name
             ' ComboBox2 feeds axis 3 and ComboBox1 feeds axis 2; the numbering is crossed.
-            _histogram.Axis(3).CrossesAxis = get_ComboBox2().Text
+            _histogram.Axis(3).CrossesAxis = ComboBox2.Text
 
-         Case get_ComboBox1().Name
-            _histogram.Axis(2).CrossesAxis = get_ComboBox1().Text
+         Case ComboBox1.Name
+            _histogram.Axis(2).CrossesAxis = ComboBox1.Text
 
          Case GetComboBox13().Name
             _histogram.Axis(0).CrossesAxis = GetComboBox13().Text
@@ -207,10 +207,10 @@ Partial Public NotInheritable Class HistogramFrm
             With _histogram.Line(e.Index + 1)
                If e.NewValue = CheckState.Unchecked Then
                   .Active = 0
-                  GetPanelNC5().Enabled = False
+                  panelNC5.Enabled = False
                Else
                   .Active = 1
-                  GetPanelNC5().Enabled = True
+                  panelNC5.Enabled = True
                End If
             End With
 
@@ -223,10 +223,10 @@ Partial Public NotInheritable Class HistogramFrm
             With _histogram.Labs.Comments(e.Index + 1)
                If e.NewValue = CheckState.Unchecked Then
                   .Active = 0
-                  GetPanelNC7().Enabled = False
+                  PanelNC7.Enabled = False
                Else
                   .Active = 1
-                  GetPanelNC7().Enabled = True
+                  PanelNC7.Enabled = True
                End If
             End With
 
