@@ -27,26 +27,26 @@ Partial Public NotInheritable Class ContourPlotFrm
 				Case GetSpinBox3.Name
 					ContourPlot.Labs.Comments(CheckedList06.SelectedIndex + 1).ShiftH(ContourPlot.Labs.Comments(CheckedList06.SelectedIndex + 1).LayType) = CInt(GetSpinBox3.Value)
 
-				Case GetSpinBox03.Name
-					ContourPlot.PlotData.DataWidth = CInt(GetSpinBox03.Value)
+				Case SpinBox03.Name
+					ContourPlot.PlotData.DataWidth = CInt(SpinBox03.Value)
 
-				Case GetSpinBox04.Name
-					ContourPlot.PlotData.DataHeight = CInt(GetSpinBox04.Value)
+				Case SpinBox04.Name
+					ContourPlot.PlotData.DataHeight = CInt(SpinBox04.Value)
 
-				Case GetSpinBox10.Name
-					ContourPlot.Legend.MarginInside(0) = CInt(GetSpinBox10.Value)
+				Case SpinBox10.Name
+					ContourPlot.Legend.MarginInside(0) = CInt(SpinBox10.Value)
 
-				Case GetSpinBox9.Name
-					ContourPlot.Legend.MarginInside(1) = CInt(GetSpinBox9.Value)
+				Case SpinBox9.Name
+					ContourPlot.Legend.MarginInside(1) = CInt(SpinBox9.Value)
 
-				Case GetSpinBox8.Name
-					ContourPlot.Legend.MarginInside(2) = CInt(GetSpinBox8.Value)
+				Case SpinBox8.Name
+					ContourPlot.Legend.MarginInside(2) = CInt(SpinBox8.Value)
 
-				Case GetSpinBox7.Name
-					ContourPlot.Legend.MarginInside(3) = CInt(GetSpinBox7.Value)
+				Case SpinBox7.Name
+					ContourPlot.Legend.MarginInside(3) = CInt(SpinBox7.Value)
 
-				Case GetSpinBox6.Name
-					ContourPlot.Legend.MarginInsideBetweenColumns = CInt(GetSpinBox6.Value)
+				Case SpinBox6.Name
+					ContourPlot.Legend.MarginInsideBetweenColumns = CInt(SpinBox6.Value)
 
 				Case SpinBox06.Name
 					ContourPlot.Legend.MarginBetweenRowSections = CInt(SpinBox06.Value)
@@ -54,29 +54,29 @@ Partial Public NotInheritable Class ContourPlotFrm
 				Case SpinBox02.Name
 					ContourPlot.Legend.MarginInsideBetweenSymText = CInt(SpinBox02.Value)
 
-				Case GetSpinBox05.Name
-					ContourPlot.Legend.Margin(0) = CInt(GetSpinBox05.Value)
+				Case SpinBox05.Name
+					ContourPlot.Legend.Margin(0) = CInt(SpinBox05.Value)
 
-				Case GetSpinBox32.Name
-					ContourPlot.Legend.Margin(1) = CInt(GetSpinBox32.Value)
+				Case SpinBox32.Name
+					ContourPlot.Legend.Margin(1) = CInt(SpinBox32.Value)
 
-				Case GetSpinBox42.Name
-					ContourPlot.Legend.Margin(2) = CInt(GetSpinBox42.Value)
+				Case SpinBox42.Name
+					ContourPlot.Legend.Margin(2) = CInt(SpinBox42.Value)
 
-				Case GetSpinBox5.Name
-					ContourPlot.Legend.Margin(3) = CInt(GetSpinBox5.Value)
+				Case SpinBox5.Name
+					ContourPlot.Legend.Margin(3) = CInt(SpinBox5.Value)
 
-				Case GetSpinBox13.Name
-					ContourPlot.Legend.SpacingAfter = CInt(GetSpinBox13.Value)
+				Case SpinBox13.Name
+					ContourPlot.Legend.SpacingAfter = CInt(SpinBox13.Value)
 
-				Case GetSpinBox22.Name
-					ContourPlot.Legend.SpacingBefore = CInt(GetSpinBox22.Value)
+				Case SpinBox22.Name
+					ContourPlot.Legend.SpacingBefore = CInt(SpinBox22.Value)
 
-				Case GetSpinBox02.Name
-					ContourPlot.Legend.ShiftV = CInt(GetSpinBox02.Value)
+				Case SpinBox02.Name
+					ContourPlot.Legend.ShiftV = CInt(SpinBox02.Value)
 
-				Case GetSpinBox01.Name
-					ContourPlot.Legend.ShiftH = CInt(GetSpinBox01.Value)
+				Case SpinBox01.Name
+					ContourPlot.Legend.ShiftH = CInt(SpinBox01.Value)
 
 				Case SpinBox01.Name
 					ContourPlot.Legend.SLab(0).SymbolSize = CInt(SpinBox01.Value)
@@ -84,11 +84,11 @@ Partial Public NotInheritable Class ContourPlotFrm
 				Case GetSpinBox11.Name
 					ContourPlot.Legend.SLab(_sLabOrder(CheckedList01.SelectedIndex + 1)).SymbolSize = CInt(GetSpinBox11.Value)
 
-				Case GetSpinBoxOne.Name
-					ContourPlot.Legend.GLab(0).Width = CInt(GetSpinBoxOne.Value)
+				Case SpinBoxOne.Name
+					ContourPlot.Legend.GLab(0).Width = CInt(SpinBoxOne.Value)
 
-				Case get_ContourSpinBox01.Name
-					ContourPlot.Legend.GLab(0).Length = CInt(get_ContourSpinBox01.Value)
+				Case ContourSpinBox01.Name
+					ContourPlot.Legend.GLab(0).Length = CInt(ContourSpinBox01.Value)
 
 				Case GetSpinBoxTwo.Name
 					i = ContourPlot.Legend.GroupOrder(CheckedList03.SelectedIndex + 1)
@@ -102,8 +102,8 @@ Partial Public NotInheritable Class ContourPlotFrm
 					i = ContourPlot.Legend.GroupOrder(CheckedList03.SelectedIndex + 1)
 					ContourPlot.Legend.GLab(i).VerticalSpace = CInt(SpinBox03.Value)
 
-				Case GetSpinBoxFour.Name
-					ContourPlot.Legend.TLab(0).SymbolSize = CInt(GetSpinBoxFour.Value)
+				Case SpinBoxFour.Name
+					ContourPlot.Legend.TLab(0).SymbolSize = CInt(SpinBoxFour.Value)
 
 				Case SpinBox04.Name
 					ContourPlot.Legend.VLab(_vLabOrder(CheckedList02.SelectedIndex + 1)).VerticalSpace = CInt(SpinBox04.Value)
@@ -111,80 +111,80 @@ Partial Public NotInheritable Class ContourPlotFrm
 				Case SpinBox05.Name
 					ContourPlot.Legend.SLab(_sLabOrder(CheckedList01.SelectedIndex + 1)).VerticalSpace = CInt(SpinBox05.Value)
 
-				Case get_ContourSpinBox04.Name
-					ContourPlot.Legend.VLab(0).Width = CInt(get_ContourSpinBox04.Value)
+				Case ContourSpinBox04.Name
+					ContourPlot.Legend.VLab(0).Width = CInt(ContourSpinBox04.Value)
 
-				Case get_ContourSpinBox03.Name
-					ContourPlot.Legend.VLab(_vLabOrder(CheckedList02.SelectedIndex + 1)).Width = CInt(get_ContourSpinBox03.Value)
+				Case ContourSpinBox03.Name
+					ContourPlot.Legend.VLab(_vLabOrder(CheckedList02.SelectedIndex + 1)).Width = CInt(ContourSpinBox03.Value)
 
-				Case get_ContourSpinBox05.Name
-					ContourPlot.Legend.VLab(0).Length = CInt(get_ContourSpinBox05.Value)
+				Case ContourSpinBox05.Name
+					ContourPlot.Legend.VLab(0).Length = CInt(ContourSpinBox05.Value)
 
-				Case get_ContourSpinBox02.Name
-					ContourPlot.Legend.VLab(_vLabOrder(CheckedList02.SelectedIndex + 1)).Length = CInt(get_ContourSpinBox02.Value)
+				Case ContourSpinBox02.Name
+					ContourPlot.Legend.VLab(_vLabOrder(CheckedList02.SelectedIndex + 1)).Length = CInt(ContourSpinBox02.Value)
 
-				Case GetSpinBox12.Name
-					ContourPlot.PlotData.Margin(2) = CInt(GetSpinBox12.Value)
+				Case SpinBox12.Name
+					ContourPlot.PlotData.Margin(2) = CInt(SpinBox12.Value)
 
-				Case GetSpinBox23.Name
-					ContourPlot.PlotData.Margin(3) = CInt(GetSpinBox23.Value)
+				Case SpinBox23.Name
+					ContourPlot.PlotData.Margin(3) = CInt(SpinBox23.Value)
 
-				Case GetSpinBox4.Name
-					ContourPlot.PlotData.Margin(0) = CInt(GetSpinBox4.Value)
+				Case SpinBox4.Name
+					ContourPlot.PlotData.Margin(0) = CInt(SpinBox4.Value)
 
-				Case GetSpinBox33.Name
-					ContourPlot.PlotData.Margin(1) = CInt(GetSpinBox33.Value)
+				Case SpinBox33.Name
+					ContourPlot.PlotData.Margin(1) = CInt(SpinBox33.Value)
 
-				Case get_SpinBoxNc02.Name
-					ContourPlot.PlotData.BackgroundTransparency = CInt(get_SpinBoxNc02.Value)
+				Case SpinBoxNc02.Name
+					ContourPlot.PlotData.BackgroundTransparency = CInt(SpinBoxNc02.Value)
 
-				Case get_SpinBoxNc01.Name
-					ContourPlot.PlotData.InteriorTransparency = CInt(get_SpinBoxNc01.Value)
+				Case SpinBoxNc01.Name
+					ContourPlot.PlotData.InteriorTransparency = CInt(SpinBoxNc01.Value)
 
-				Case get_SpinBoxNc03.Name
-					ContourPlot.Legend.Transparency = CInt(get_SpinBoxNc03.Value)
+				Case SpinBoxNc03.Name
+					ContourPlot.Legend.Transparency = CInt(SpinBoxNc03.Value)
 
-				Case GetSpinBox.Name
+				Case SpinBox.Name
 					_dataLimitsChanged = 1
-					ContourPlot.DataLimits.NumPoints = CInt(GetSpinBox.Value)
+					ContourPlot.DataLimits.NumPoints = CInt(SpinBox.Value)
 
-				Case get_SpinBox25.Name
-					ContourPlot.PlotData.XSlices = CInt(get_SpinBox25.Value)
+				Case SpinBox25.Name
+					ContourPlot.PlotData.XSlices = CInt(SpinBox25.Value)
 
-					ContourPlot.PlotData.YSlices = CInt(get_SpinBox25.Value)
+					ContourPlot.PlotData.YSlices = CInt(SpinBox25.Value)
 
-				Case get_SpinBox27.Name
-					ContourPlot.PlotData.ZSlices = CInt(get_SpinBox27.Value)
+				Case SpinBox27.Name
+					ContourPlot.PlotData.ZSlices = CInt(SpinBox27.Value)
 
-				Case GetSpinBoxNCSlot12.Name
-					ContourPlot.GradientTransparency = CInt(GetSpinBoxNCSlot12.Value)
+				Case SpinBoxNCSlot12.Name
+					ContourPlot.GradientTransparency = CInt(SpinBoxNCSlot12.Value)
 
-				Case GetSpinBoxNCSlot06.Name
-					ContourPlot.GradientResolution = CInt(GetSpinBoxNCSlot06.Value)
+				Case SpinBoxNCSlot06.Name
+					ContourPlot.GradientResolution = CInt(SpinBoxNCSlot06.Value)
 
-				Case GetSpinBoxNCSlot76.Name
-					ContourPlot.GradientLegend.Width = CInt(GetSpinBoxNCSlot76.Value)
+				Case SpinBoxNCSlot76.Name
+					ContourPlot.GradientLegend.Width = CInt(SpinBoxNCSlot76.Value)
 
-				Case GetSpinBoxNCSlot64.Name
-					ContourPlot.GradientLegend.LabelNumber = CInt(GetSpinBoxNCSlot64.Value)
+				Case SpinBoxNCSlot64.Name
+					ContourPlot.GradientLegend.LabelNumber = CInt(SpinBoxNCSlot64.Value)
 
-				Case GetSpinBoxNCSlot98.Name
-					ContourPlot.GradientLegend.MarginInside = CInt(GetSpinBoxNCSlot98.Value)
+				Case SpinBoxNCSlot98.Name
+					ContourPlot.GradientLegend.MarginInside = CInt(SpinBoxNCSlot98.Value)
 
-				Case GetSpinBoxNCSlot94.Name
-					ContourPlot.GradientLegend.MarginOutside = CInt(GetSpinBoxNCSlot94.Value)
+				Case SpinBoxNCSlot94.Name
+					ContourPlot.GradientLegend.MarginOutside = CInt(SpinBoxNCSlot94.Value)
 
-				Case get_SpinBox9.Name
-					ContourPlot.GradientLegend.MarginTitle = CInt(get_SpinBox9.Value)
+				Case SpinBox9.Name
+					ContourPlot.GradientLegend.MarginTitle = CInt(SpinBox9.Value)
 
-				Case get_SpinBox7.Name
-					ContourPlot.GradientLegend.TitleRightMargin = CInt(get_SpinBox7.Value)
+				Case SpinBox7.Name
+					ContourPlot.GradientLegend.TitleRightMargin = CInt(SpinBox7.Value)
 
-				Case get_SpinBox13.Name
-					ContourPlot.GradientLegend.MarginTickLabels = CInt(get_SpinBox13.Value)
+				Case SpinBox13.Name
+					ContourPlot.GradientLegend.MarginTickLabels = CInt(SpinBox13.Value)
 
-				Case get_SpinBox11.Name
-					ContourPlot.GradientLegend.LabelRightMargin = CInt(get_SpinBox11.Value)
+				Case SpinBox11.Name
+					ContourPlot.GradientLegend.LabelRightMargin = CInt(SpinBox11.Value)
 
 			End Select
 

@@ -152,40 +152,40 @@ Partial Public NotInheritable Class ContourPlotFrm
         Dim W As String = G.Name
         Select Case W
 
-            Case (GetComboBoxThree().Name)
-                ContourPlot.Legend.TLabColorSource = GetComboBoxThree().SelectedIndex
-            Case (get_ContourComboBox02().Name)
-                ContourPlot.Legend.VLabColorSource = get_ContourComboBox02().SelectedIndex
-            Case (GetComboBox1().Name)
-                ContourPlot.Legend.VLabWidthSource = GetComboBox1().SelectedIndex
+            Case (ComboBoxThree.Name)
+                ContourPlot.Legend.TLabColorSource = ComboBoxThree.SelectedIndex
+            Case (ContourComboBox02.Name)
+                ContourPlot.Legend.VLabColorSource = ContourComboBox02.SelectedIndex
+            Case (ComboBox1.Name)
+                ContourPlot.Legend.VLabWidthSource = ComboBox1.SelectedIndex
                 ' The panel is enabled only while the width source is nonzero.
                 If ContourPlot.Legend.VLabWidthSource = 0 Then
-                    get_ContourPanel11().Enabled = False
+                    ContourPanel11.Enabled = False
                 Else
-                    get_ContourPanel11().Enabled = True
+                    ContourPanel11.Enabled = True
                 End If
-            Case (get_ContourComboBox03().Name)
-                ContourPlot.Legend.SLabColorSource = get_ContourComboBox03().SelectedIndex
-            Case (GetPaletteComboBox().Name)
-                ContourPlot.Legend.ActiveOnlyIfMultiGroups = GetPaletteComboBox().SelectedIndex
+            Case (ContourComboBox03.Name)
+                ContourPlot.Legend.SLabColorSource = ContourComboBox03.SelectedIndex
+            Case (PaletteComboBox.Name)
+                ContourPlot.Legend.ActiveOnlyIfMultiGroups = PaletteComboBox.SelectedIndex
             Case (ComboBox04().Name)
                 ContourPlot.Legend.EntryDirection = ComboBox04().SelectedIndex
             Case (ComboBox03().Name)
                 ContourPlot.Legend.NumColumns = ComboBox03().SelectedIndex
-            Case (get_ContourComboBox01().Name)
-                ContourPlot.Legend.GLabColorSource = get_ContourComboBox01().SelectedIndex
-            Case (GetComboBox32().Name)
-                ContourPlot.Legend.GLabWidthSource = GetComboBox32().SelectedIndex
+            Case (ContourComboBox01.Name)
+                ContourPlot.Legend.GLabColorSource = ContourComboBox01.SelectedIndex
+            Case (ComboBox32.Name)
+                ContourPlot.Legend.GLabWidthSource = ComboBox32.SelectedIndex
                 If ContourPlot.Legend.GLabWidthSource = 0 Then
-                    GetPanelTwo2().Enabled = False
+                    PanelTwo2.Enabled = False
                 Else
-                    GetPanelTwo2().Enabled = True
+                    PanelTwo2.Enabled = True
                 End If
-            Case (GetComboBox42().Name)
+            Case (ComboBox42.Name)
                 ' The list index is not the stored code. Index 0, 1 and 2 map to display types 0,
                 ' 3 and 4. Any other index, including -1 with nothing selected, leaves both the
                 ' type and the panel unchanged.
-                Select Case GetComboBox42().SelectedIndex
+                Select Case ComboBox42.SelectedIndex
                     Case 0
                         ContourPlot.Legend.GLabLineDisplayType = 0
                         GetPanelThree2().Enabled = True
@@ -198,46 +198,46 @@ Partial Public NotInheritable Class ContourPlotFrm
                 End Select
             Case (ComboBox02().Name)
                 ContourPlot.Legend.SLabUseActualSymSize = ComboBox02().SelectedIndex
-            Case (GetComboBoxOne().Name)
-                ContourPlot.Legend.TLabUseActualSymSize = GetComboBoxOne().SelectedIndex
+            Case (ComboBoxOne.Name)
+                ContourPlot.Legend.TLabUseActualSymSize = ComboBoxOne.SelectedIndex
             Case (ComboBox01().Name)
                 ContourPlot.Legend.SLabDisplayAsSquares = ComboBox01().SelectedIndex
-            Case (GetComboBox2().Name)
-                ContourPlot.Legend.VertSpacingType = GetComboBox2().SelectedIndex
-            Case (GetComboBoxTwo().Name)
-                ContourPlot.Legend.TLabDisplayAsSquares = GetComboBoxTwo().SelectedIndex
+            Case (ComboBox2.Name)
+                ContourPlot.Legend.VertSpacingType = ComboBox2.SelectedIndex
+            Case (ComboBoxTwo.Name)
+                ContourPlot.Legend.TLabDisplayAsSquares = ComboBoxTwo.SelectedIndex
 
                 ' Axis & GL Tab
-            Case (GetComboBox23().Name)
+            Case (ComboBox23.Name)
                 ' Axes 2 and 3 always share one log base and format, and so do axes 0 and 1 below.
                 ' Only the first axis of each pair is read from the control.
-                ContourPlot.Axis(2).LogBaseId = GetComboBox23().SelectedIndex
+                ContourPlot.Axis(2).LogBaseId = ComboBox23.SelectedIndex
                 ContourPlot.Axis(3).LogBaseId = ContourPlot.Axis(2).LogBaseId
-            Case (GetComboBox33().Name)
-                ContourPlot.Axis(2).LogFormat = GetComboBox33().SelectedIndex
+            Case (ComboBox33.Name)
+                ContourPlot.Axis(2).LogFormat = ComboBox33.SelectedIndex
                 ContourPlot.Axis(3).LogFormat = ContourPlot.Axis(2).LogFormat
             Case (GetComboBox13().Name)
                 ApplyAxisScale(0)
-            Case (GetComboBox5().Name)
-                ContourPlot.Axis(0).LogBaseId = GetComboBox5().SelectedIndex
+            Case (ComboBox5.Name)
+                ContourPlot.Axis(0).LogBaseId = ComboBox5.SelectedIndex
                 ContourPlot.Axis(1).LogBaseId = ContourPlot.Axis(0).LogBaseId
-            Case (GetComboBox6().Name)
-                ContourPlot.Axis(0).LogFormat = GetComboBox6().SelectedIndex
+            Case (ComboBox6.Name)
+                ContourPlot.Axis(0).LogFormat = ComboBox6.SelectedIndex
                 ContourPlot.Axis(1).LogFormat = ContourPlot.Axis(0).LogFormat
             Case (GetComboBox43().Name)
                 ApplyAxisScale(1)
-            Case (get_ComboBox46().Name)
-                ContourPlot.ContourValLabs.RefVals(0).CustomFont = get_ComboBox46().SelectedIndex
-            Case (get_ComboBox44().Name)
-                ContourPlot.ContourValLabs.RefVals(0).CustomLabel = get_ComboBox44().SelectedIndex
-            Case (GetComboBoxNCSlot36().Name)
-                ContourPlot.GradientLegend.Location = GetComboBoxNCSlot36().SelectedIndex
-            Case (GetComboBoxNCSlot86().Name)
-                ContourPlot.GradientLegend.TitleOrientation = GetComboBoxNCSlot86().SelectedIndex
-            Case (get_ComboBox5().Name)
-                ContourPlot.GradientLegend.TitleLocation = get_ComboBox5().SelectedIndex
-            Case (get_ComboBox6().Name)
-                ContourPlot.GradientLegend.LabelLocation = get_ComboBox6().SelectedIndex
+            Case (ComboBox46.Name)
+                ContourPlot.ContourValLabs.RefVals(0).CustomFont = ComboBox46.SelectedIndex
+            Case (ComboBox44.Name)
+                ContourPlot.ContourValLabs.RefVals(0).CustomLabel = ComboBox44.SelectedIndex
+            Case (ComboBoxNCSlot36.Name)
+                ContourPlot.GradientLegend.Location = ComboBoxNCSlot36.SelectedIndex
+            Case (ComboBoxNCSlot86.Name)
+                ContourPlot.GradientLegend.TitleOrientation = ComboBoxNCSlot86.SelectedIndex
+            Case (ComboBox5.Name)
+                ContourPlot.GradientLegend.TitleLocation = ComboBox5.SelectedIndex
+            Case (ComboBox6.Name)
+                ContourPlot.GradientLegend.LabelLocation = ComboBox6.SelectedIndex
         End Select
         ' This redraws after every handled change, and also when the sender matches none of the
         ' cases.

@@ -25,31 +25,31 @@ Partial Public NotInheritable Class ContourPlotFrm
             lineBut = GetRunSplitButton()
             PlotRenderer3.DrawLinePreview(selIndex, lineBut, ContourPlot.PlotData.BackgroundFrame)
             ' The button goes back through its setter once the preview has been drawn on it.
-            SetRunSplitButton(lineBut)
+            RunSplitButton = lineBut
         ElseIf butName = GetSplitButtonOne().Name Then
             lineBut = GetSplitButtonOne()
             PlotRenderer3.DrawLinePreview(selIndex, lineBut, ContourPlot.Axis(0).Line)
-            SetSplitButtonOne(lineBut)
+            SplitButtonOne = lineBut
         ElseIf butName = GetSplitButtonEleven().Name Then
             lineBut = GetSplitButtonEleven()
             PlotRenderer3.DrawLinePreview(selIndex, lineBut, ContourPlot.Axis(1).Line)
-            SetSplitButtonEleven(lineBut)
+            SplitButtonEleven = lineBut
         ElseIf butName = GetSplitButtonTwelve().Name Then
             lineBut = GetSplitButtonTwelve()
             PlotRenderer3.DrawLinePreview(selIndex, lineBut, ContourPlot.Axis(2).Line)
-            SetSplitButtonTwelve(lineBut)
+            SplitButtonTwelve = lineBut
         ElseIf butName = GetSplitButtonTwo().Name Then
             lineBut = GetSplitButtonTwo()
             PlotRenderer3.DrawLinePreview(selIndex, lineBut, ContourPlot.Axis(3).Line)
-            SetSplitButtonTwo(lineBut)
-        ElseIf butName = get_SplitButton012().Name Then
-            lineBut = get_SplitButton012()
+            SplitButtonTwo = lineBut
+        ElseIf butName = SplitButton012.Name Then
+            lineBut = SplitButton012
             PlotRenderer3.DrawLinePreview(selIndex, lineBut, ContourPlot.Legend.Frame)
-            set_SplitButton012(lineBut)
+            SplitButton012 = lineBut
         ElseIf butName = GetSplitButtonSix().Name Then
             lineBut = GetSplitButtonSix()
             PlotRenderer3.DrawLinePreview(selIndex, lineBut, ContourPlot.Axis(0).GridMajor.Line)
-            SetSplitButtonSix(lineBut)
+            SplitButtonSix = lineBut
             ' Axis(0) and Axis(1) share one major grid style, so the new style is copied after the
             ' preview call to pick up what it left in Axis(0). Axis(1) has no button here, so
             ' edits only ever flow from Axis(0) to Axis(1).
@@ -57,44 +57,44 @@ Partial Public NotInheritable Class ContourPlotFrm
         ElseIf butName = GetSplitButtonFive().Name Then
             lineBut = GetSplitButtonFive()
             PlotRenderer3.DrawLinePreview(selIndex, lineBut, ContourPlot.Axis(0).GridMinor.Line)
-            SetSplitButtonFive(lineBut)
+            SplitButtonFive = lineBut
             ContourPlot.Axis(1).GridMinor.Line = CType(ContourPlot.Axis(0).GridMinor.Line.Clone, LegendStructures.LineGroupsStructure)
         ElseIf butName = GetSplitButtonTen().Name Then
             lineBut = GetSplitButtonTen()
             PlotRenderer3.DrawLinePreview(selIndex, lineBut, ContourPlot.Axis(3).GridMajor.Line)
-            SetSplitButtonTen(lineBut)
+            SplitButtonTen = lineBut
             ' Axis(3) is the source and Axis(2) the copy, the reverse order of the Axis(0) to
             ' Axis(1) pairs above.
             ContourPlot.Axis(2).GridMajor.Line = CType(ContourPlot.Axis(3).GridMajor.Line.Clone, LegendStructures.LineGroupsStructure)
         ElseIf butName = GetSplitButtonNine().Name Then
             lineBut = GetSplitButtonNine()
             PlotRenderer3.DrawLinePreview(selIndex, lineBut, ContourPlot.Axis(3).GridMinor.Line)
-            SetSplitButtonNine(lineBut)
+            SplitButtonNine = lineBut
             ContourPlot.Axis(2).GridMinor.Line = CType(ContourPlot.Axis(3).GridMinor.Line.Clone, LegendStructures.LineGroupsStructure)
         ElseIf butName = GetSplitButtonFour().Name Then
             lineBut = GetSplitButtonFour()
             PlotRenderer3.DrawLinePreview(selIndex, lineBut, ContourPlot.GridLine1(1).Line)
-            SetSplitButtonFour(lineBut)
+            SplitButtonFour = lineBut
         ElseIf butName = GetSplitButtonThree().Name Then
             lineBut = GetSplitButtonThree()
             PlotRenderer3.DrawLinePreview(selIndex, lineBut, ContourPlot.GridLine2(1).Line)
-            SetSplitButtonThree(lineBut)
+            SplitButtonThree = lineBut
         ElseIf butName = GetSplitButtonEight().Name Then
             lineBut = GetSplitButtonEight()
             PlotRenderer3.DrawLinePreview(selIndex, lineBut, ContourPlot.GridLine1(0).Line)
-            SetSplitButtonEight(lineBut)
+            SplitButtonEight = lineBut
         ElseIf butName = GetSplitButtonSeven().Name Then
             lineBut = GetSplitButtonSeven()
             PlotRenderer3.DrawLinePreview(selIndex, lineBut, ContourPlot.GridLine2(0).Line)
-            SetSplitButtonSeven(lineBut)
+            SplitButtonSeven = lineBut
         ElseIf butName = GetSplitButton1().Name Then
             lineBut = GetSplitButton1()
             PlotRenderer3.DrawLinePreview(selIndex, lineBut, ContourPlot.Line(CheckedList04().SelectedIndex + 1).Line)
-            SetSplitButton1(lineBut)
+            SplitButton1 = lineBut
         ElseIf butName = GetSplitButtonSlot24().Name Then
             lineBut = GetSplitButtonSlot24()
             PlotRenderer3.DrawLinePreview(selIndex, lineBut, ContourPlot.GradientLegend.Line)
-            SetSplitButtonSlot25(lineBut)
+            SplitButtonSlot25 = lineBut
         End If
         ' The redraw runs on every call, including when no branch matched.
         StartPlotWorker()
@@ -119,27 +119,27 @@ Partial Public NotInheritable Class ContourPlotFrm
             lineBut = GetSplitButtonOne()
             ' FormType is passed unchanged to every dialog this form opens.
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55254), lineBut, ContourPlot.Axis(0).Line, ContourPlot.Axis(0).LineAddEnds, FormType)
-            SetSplitButtonOne(CType(lineBut, RenlevoControls.SplitButton))
+            SplitButtonOne = CType(lineBut, RenlevoControls.SplitButton)
         ElseIf butName = GetSplitButtonEleven().Name Then
             OperationCode = 302
             lineBut = GetSplitButtonEleven()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55297), lineBut, ContourPlot.Axis(1).Line, ContourPlot.Axis(1).LineAddEnds, FormType)
-            SetSplitButtonEleven(CType(lineBut, RenlevoControls.SplitButton))
+            SplitButtonEleven = CType(lineBut, RenlevoControls.SplitButton)
         ElseIf butName = GetSplitButtonTwelve().Name Then
             OperationCode = 303
             lineBut = GetSplitButtonTwelve()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55342), lineBut, ContourPlot.Axis(2).Line, ContourPlot.Axis(2).LineAddEnds, FormType)
-            SetSplitButtonTwelve(CType(lineBut, RenlevoControls.SplitButton))
+            SplitButtonTwelve = CType(lineBut, RenlevoControls.SplitButton)
         ElseIf butName = GetSplitButtonTwo().Name Then
             OperationCode = 304
             lineBut = GetSplitButtonTwo()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55383), lineBut, ContourPlot.Axis(3).Line, ContourPlot.Axis(3).LineAddEnds, FormType)
-            SetSplitButtonTwo(CType(lineBut, RenlevoControls.SplitButton))
+            SplitButtonTwo = CType(lineBut, RenlevoControls.SplitButton)
         ElseIf butName = GetSplitButtonSix().Name Then
             OperationCode = 305
             lineBut = GetSplitButtonSix()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55430), lineBut, ContourPlot.Axis(0).GridMajor.Line, ContourPlot.Axis(0).GridMajor.LineAddEnds, FormType)
-            SetSplitButtonSix(CType(lineBut, RenlevoControls.SplitButton))
+            SplitButtonSix = CType(lineBut, RenlevoControls.SplitButton)
             ' The copy runs after the dialog, so it carries whatever the dialog left in Axis(0).
             ' Moving it above the dialog would copy the old style.
             ContourPlot.Axis(1).GridMajor.Line = CType(ContourPlot.Axis(0).GridMajor.Line.Clone, LegendStructures.LineGroupsStructure)
@@ -147,50 +147,50 @@ Partial Public NotInheritable Class ContourPlotFrm
             OperationCode = 306
             lineBut = GetSplitButtonFive()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55499), lineBut, ContourPlot.Axis(0).GridMinor.Line, ContourPlot.Axis(0).GridMinor.LineAddEnds, FormType)
-            SetSplitButtonFive(CType(lineBut, RenlevoControls.SplitButton))
+            SplitButtonFive = CType(lineBut, RenlevoControls.SplitButton)
             ContourPlot.Axis(1).GridMinor.Line = CType(ContourPlot.Axis(0).GridMinor.Line.Clone, LegendStructures.LineGroupsStructure)
         ElseIf butName = GetSplitButtonFour().Name Then
             OperationCode = 309
             lineBut = GetSplitButtonFour()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55568), lineBut, ContourPlot.GridLine1(1).Line, ContourPlot.GridLine1(1).LineAddEnds, FormType)
-            SetSplitButtonFour(CType(lineBut, RenlevoControls.SplitButton))
+            SplitButtonFour = CType(lineBut, RenlevoControls.SplitButton)
         ElseIf butName = GetSplitButtonThree().Name Then
             OperationCode = 310
             lineBut = GetSplitButtonThree()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55635), lineBut, ContourPlot.GridLine2(1).Line, ContourPlot.GridLine2(1).LineAddEnds, FormType)
-            SetSplitButtonThree(CType(lineBut, RenlevoControls.SplitButton))
+            SplitButtonThree = CType(lineBut, RenlevoControls.SplitButton)
         ElseIf butName = GetSplitButtonTen().Name Then
             OperationCode = 307
             lineBut = GetSplitButtonTen()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55702), lineBut, ContourPlot.Axis(3).GridMajor.Line, ContourPlot.Axis(3).GridMajor.LineAddEnds, FormType)
-            SetSplitButtonTen(CType(lineBut, RenlevoControls.SplitButton))
+            SplitButtonTen = CType(lineBut, RenlevoControls.SplitButton)
             ContourPlot.Axis(2).GridMajor.Line = CType(ContourPlot.Axis(3).GridMajor.Line.Clone, LegendStructures.LineGroupsStructure)
         ElseIf butName = GetSplitButtonNine().Name Then
             OperationCode = 308
             lineBut = GetSplitButtonNine()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55771), lineBut, ContourPlot.Axis(3).GridMinor.Line, ContourPlot.Axis(3).GridMinor.LineAddEnds, FormType)
-            SetSplitButtonNine(CType(lineBut, RenlevoControls.SplitButton))
+            SplitButtonNine = CType(lineBut, RenlevoControls.SplitButton)
             ContourPlot.Axis(2).GridMinor.Line = CType(ContourPlot.Axis(3).GridMinor.Line.Clone, LegendStructures.LineGroupsStructure)
         ElseIf butName = GetSplitButtonEight().Name Then
             OperationCode = 311
             lineBut = GetSplitButtonEight()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55568), lineBut, ContourPlot.GridLine1(0).Line, ContourPlot.GridLine1(0).LineAddEnds, FormType)
-            SetSplitButtonEight(CType(lineBut, RenlevoControls.SplitButton))
+            SplitButtonEight = CType(lineBut, RenlevoControls.SplitButton)
         ElseIf butName = GetSplitButtonSeven().Name Then
             OperationCode = 312
             lineBut = GetSplitButtonSeven()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55840), lineBut, ContourPlot.GridLine2(0).Line, ContourPlot.GridLine2(0).LineAddEnds, FormType)
-            SetSplitButtonSeven(CType(lineBut, RenlevoControls.SplitButton))
+            SplitButtonSeven = CType(lineBut, RenlevoControls.SplitButton)
         ElseIf butName = GetRunSplitButton().Name Then
             OperationCode = 329
             lineBut = GetRunSplitButton()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55907), lineBut, ContourPlot.PlotData.BackgroundFrame, ContourPlot.PlotData.BackgroundFrameAddEnds, FormType)
-            SetRunSplitButton(CType(lineBut, RenlevoControls.SplitButton))
-        ElseIf butName = get_SplitButton012().Name Then
+            RunSplitButton = CType(lineBut, RenlevoControls.SplitButton)
+        ElseIf butName = SplitButton012.Name Then
             OperationCode = 319
-            lineBut = get_SplitButton012()
+            lineBut = SplitButton012
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55964), lineBut, ContourPlot.Legend.Frame, ContourPlot.Legend.FrameAddEnds, FormType)
-            set_SplitButton012(CType(lineBut, RenlevoControls.SplitButton))
+            SplitButton012 = CType(lineBut, RenlevoControls.SplitButton)
         ElseIf butName = GetSplitButton1().Name Then
             ' Same numbering as the preview handler: selection plus one, and -1 (no selection)
             ' gives 0.
@@ -198,12 +198,12 @@ Partial Public NotInheritable Class ContourPlotFrm
             OperationCode = 320
             lineBut = GetSplitButton1()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(56013) & LineNum.ToString & StringTable.ReadString(55239), lineBut, ContourPlot.Line(LineNum).Line, ContourPlot.Line(LineNum).LineAddEnds, FormType)
-            SetSplitButton1(CType(lineBut, RenlevoControls.SplitButton))
+            SplitButton1 = CType(lineBut, RenlevoControls.SplitButton)
         ElseIf butName = GetSplitButtonSlot24().Name Then
             OperationCode = 323
             lineBut = GetSplitButtonSlot24()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(138275), lineBut, ContourPlot.GradientLegend.Line, ContourPlot.GradientLegend.LineAddEnds, FormType)
-            SetSplitButtonSlot25(CType(lineBut, RenlevoControls.SplitButton))
+            SplitButtonSlot25 = CType(lineBut, RenlevoControls.SplitButton)
         End If
         ' The redraw runs even if the dialog was left without changes.
         StartPlotWorker()

@@ -23,7 +23,7 @@ Partial Public NotInheritable Class ContourPlotFrm
     Private Sub OnGradientFillSelected(ByVal sender As Object, ByVal e As EventArgs)
         Dim Sel As SplitButton = CType(sender, SplitButton)
         Dim SelInd As Integer = Sel.SelectedIndex + 1
-        PlotRenderer3.ApplyGradientToButton(1, SelInd, GetSplitButtonSlot16, ContourPlot.GradientFill)
+        PlotRenderer3.ApplyGradientToButton(1, SelInd, SplitButtonSlot16, ContourPlot.GradientFill)
         StartPlotWorker() 'Graph Now
     End Sub
 
@@ -50,7 +50,7 @@ Partial Public NotInheritable Class ContourPlotFrm
         OperationCode = 322
         ' The gradient button and the gradient fill are edited together so the button image stays
         ' in step with the model.
-        PlotRenderer3.EditGradient(GetSplitButtonSlot16, ContourPlot.GradientFill, FormType)
+        PlotRenderer3.EditGradient(SplitButtonSlot16, ContourPlot.GradientFill, FormType)
         StartPlotWorker() 'Graph Now
     End Sub
     Private Sub OnResetFillClick(ByVal sender As Object, ByVal e As EventArgs)
@@ -156,14 +156,14 @@ Partial Public NotInheritable Class ContourPlotFrm
                 CheckBox08.Checked = True
             End If
             If .CustomWidth = 0 Then
-                GetCheckBoxOne.Checked = False
+                CheckBoxOne.Checked = False
             Else
-                GetCheckBoxOne.Checked = True
+                CheckBoxOne.Checked = True
             End If
             If .CustomLength = 0 Then
-                GetCheckBoxTwo.Checked = False
+                CheckBoxTwo.Checked = False
             Else
-                GetCheckBoxTwo.Checked = True
+                CheckBoxTwo.Checked = True
             End If
             If .NewColumn = 0 Then
                 CheckBox02.Checked = False
@@ -272,9 +272,9 @@ Partial Public NotInheritable Class ContourPlotFrm
                     ContourCheckBox04.Checked = True
                 End If
                 If .NewColumn = 0 Then
-                    GetCheckBox4.Checked = False
+                    CheckBox4.Checked = False
                 Else
-                    GetCheckBox4.Checked = True
+                    CheckBox4.Checked = True
                 End If
                 If .ShowVertSpace = 0 Then
                     CheckBox06.Checked = False
@@ -308,14 +308,14 @@ Partial Public NotInheritable Class ContourPlotFrm
                     GetPanel24.Enabled = True
                 End If
                 If .CustomFont = 0 Then
-                    GetCheckBox22.Checked = False
+                    CheckBox22.Checked = False
                 Else
-                    GetCheckBox22.Checked = True
+                    CheckBox22.Checked = True
                 End If
                 If .CustomLayout = 0 Then
-                    GetCheckBox12.Checked = False
+                    CheckBox12.Checked = False
                 Else
-                    GetCheckBox12.Checked = True
+                    CheckBox12.Checked = True
                 End If
                 If .CustomTitle = 0 Then
                     CheckBox10.Checked = False
@@ -338,9 +338,9 @@ Partial Public NotInheritable Class ContourPlotFrm
                     GetSpinBox11.Value = .SymbolSize
                 End If
                 If .NewColumn = 0 Then
-                    GetCheckBox5.Checked = False
+                    CheckBox5.Checked = False
                 Else
-                    GetCheckBox5.Checked = True
+                    CheckBox5.Checked = True
                 End If
                 If .ShowVertSpace = 0 Then
                     CheckBox07.Checked = False

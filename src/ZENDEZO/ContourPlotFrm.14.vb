@@ -40,13 +40,13 @@ Partial Public NotInheritable Class ContourPlotFrm
             With CType(Sender, System.Windows.Forms.RadioButton)
                 If .Checked Then
                     Select Case .Name
-                        Case GetRadioButtonNCSlot44().Name
+                        Case RadioButtonNCSlot44.Name
                             GetPanelNCSlot46().Enabled = False
                             Me.ContourPlot.GradientRangeType = 0
-                        Case GetRadioButtonNCSlot42().Name
+                        Case RadioButtonNCSlot42.Name
                             GetPanelNCSlot46().Enabled = False
                             Me.ContourPlot.GradientRangeType = 1
-                        Case GetRadioButtonNCSlot38().Name
+                        Case RadioButtonNCSlot38.Name
                             ' Only range type 2 enables the panel with the range inputs.
                             GetPanelNCSlot46().Enabled = True
                             Me.ContourPlot.GradientRangeType = 2
@@ -65,12 +65,12 @@ Partial Public NotInheritable Class ContourPlotFrm
             With CType(Sender, System.Windows.Forms.RadioButton)
                 If .Checked Then
                     Select Case .Name
-                        Case GetRadioButtonNCSlot58().Name
-                            GetPanelNCSlot62().Enabled = True
+                        Case RadioButtonNCSlot58.Name
+                            PanelNCSlot62.Enabled = True
                             GetTextBoxNCSlot60().Enabled = False
                             Me.ContourPlot.GradientLegend.LabelType = 0
-                        Case GetRadioButtonNCSlot56().Name
-                            GetPanelNCSlot62().Enabled = False
+                        Case RadioButtonNCSlot56.Name
+                            PanelNCSlot62.Enabled = False
                             GetTextBoxNCSlot60().Enabled = True
                             Me.ContourPlot.GradientLegend.LabelType = 1
                     End Select
@@ -91,9 +91,9 @@ Partial Public NotInheritable Class ContourPlotFrm
         Dim OutParams As ContourPlotType = CType(Params(0), ContourPlotType).Clone
         Dim InParams As ContourPlotInType = CType(Params(1), ContourPlotInType).Clone
 
-        Dim worker As BackgroundWorker = GetRenderWorker()
+        Dim worker As BackgroundWorker = RenderWorker
         ContourRenderer.DrawContourPlot(InParams, OutParams, worker)
-        SetRenderWorker(worker)
+        RenderWorker = worker
 
     End Sub
 
@@ -107,9 +107,9 @@ Partial Public NotInheritable Class ContourPlotFrm
             ' A minimized window does not load the image, but the run still counts.
             If Me.WindowState <> System.Windows.Forms.FormWindowState.Minimized Then
 
-                Dim previewBox As PictureBox = GetPreviewPictureBox()
+                Dim previewBox As PictureBox = PreviewPictureBox
                 ChartHelpers.LoadImageFile(PlotInput.SPL.MetaFileName, previewBox)
-                SetPreviewPictureBox(CType(previewBox, RenlevoControls.PictureBoxNC))
+                PreviewPictureBox = CType(previewBox, RenlevoControls.PictureBoxNC)
 
             End If
         End If

@@ -133,11 +133,11 @@ Partial Public NotInheritable Class ContourPlotFrm
 
                 Select Case ContourPlot.Axis(2).Scale
                     Case 1
-                        GetPanel54().Enabled = False
+                        Panel54.Enabled = False
                         GetButtonThree2().Enabled = True
                         GetButtonFour().Enabled = True
                     Case 2
-                        GetPanel54().Enabled = True
+                        Panel54.Enabled = True
                         GetButtonThree2().Enabled = False
                         GetButtonFour().Enabled = False
 
@@ -150,11 +150,11 @@ Partial Public NotInheritable Class ContourPlotFrm
 
                 Select Case ContourPlot.Axis(1).Scale
                     Case 1
-                        GetPanel83().Enabled = False
+                        Panel83.Enabled = False
                         GetButtonOne().Enabled = True
                         GetButtonTwo2().Enabled = True
                     Case 2
-                        GetPanel83().Enabled = True
+                        Panel83.Enabled = True
                         GetButtonOne().Enabled = False
                         GetButtonTwo2().Enabled = False
 
@@ -262,7 +262,7 @@ Partial Public NotInheritable Class ContourPlotFrm
             End If
 
             _dataOffset = 0
-            GetRenderWorker().RunWorkerAsync(New Object() {ContourPlot, PlotInput})
+            RenderWorker.RunWorkerAsync(New Object() {ContourPlot, PlotInput})
         Else
             _dataOffset = 1
         End If

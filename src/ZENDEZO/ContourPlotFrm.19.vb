@@ -119,7 +119,7 @@ Partial Public NotInheritable Class ContourPlotFrm
                             If Not button Is _orangeButton And button.Visible AndAlso TypeOf button Is ButtonOrange Then
 
                                 'Within a buttonheight above the selected control
-                                If Not button.Bottom > _orangeButton.Top And button.Bottom >= _orangeButton.Top - Me.GetHeadingLineOne().Height Then
+                                If Not button.Bottom > _orangeButton.Top And button.Bottom >= _orangeButton.Top - Me.HeadingLineOne.Height Then
                                     Call OnButtonMouseDown(button, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
                                     Dim bu As Boolean = button.Focus
                                     Exit For
@@ -134,7 +134,7 @@ Partial Public NotInheritable Class ContourPlotFrm
                             If Not button Is _orangeButton And button.Visible AndAlso TypeOf button Is ButtonOrange Then
 
                                 'Within a buttonheight below the selected control
-                                If Not button.Top < _orangeButton.Bottom And button.Top <= _orangeButton.Bottom + Me.GetHeadingLineOne().Height Then
+                                If Not button.Top < _orangeButton.Bottom And button.Top <= _orangeButton.Bottom + Me.HeadingLineOne.Height Then
                                     Call OnButtonMouseDown(button, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
                                     Dim bu As Boolean = button.Focus
                                     Exit For
@@ -180,13 +180,13 @@ Partial Public NotInheritable Class ContourPlotFrm
             ' PlotWidth = 0 is passed to TogglePanelCollapse as its flag.
             Dim b As Boolean = Reporting.GlobalSettings.PlotWidth = 0
             Dim helpButton As Button = Me.GetHelpButton()
-            Dim curvedPanel As Panel = Me.GetCurvedPanel()
-            Dim axisPanel As Panel = Me.GetAxisPanel()
-            Dim mainSplit As SplitContainer = Me.GetMainSplitContainer()
+            Dim curvedPanel As Panel = Me.CurvedPanel
+            Dim axisPanel As Panel = Me.AxisPanel
+            Dim mainSplit As SplitContainer = Me.MainSplitContainer
             Reporting.ChartHelpers.TogglePanelCollapse(b, helpButton, curvedPanel, axisPanel, mainSplit)
-            Me.SetMainSplitContainer(mainSplit)
-            Me.SetAxisPanel(CType(axisPanel, PanelNC))
-            Me.SetCurvedPanel(CType(curvedPanel, PanelCurvedNC))
+            MainSplitContainer = mainSplit
+            AxisPanel = CType(axisPanel, PanelNC)
+            CurvedPanel = CType(curvedPanel, PanelCurvedNC)
             Me.SetHelpButton(CType(helpButton, ButtonNC))
         End If
     End Sub
@@ -218,17 +218,17 @@ Partial Public NotInheritable Class ContourPlotFrm
 
     Private Sub OnDefaultButtonClick(d As Object, e As EventArgs)
         ' The default button has no action of its own and runs the cancel button's click.
-        Dim but As Button = CType(Me.GetCancelButton(), Button)
+        Dim but As Button = CType(Me.CancelButton, Button)
         but.PerformClick()
     End Sub
 
     Private Sub OnCheckBoxChanged(d As Object, e As EventArgs)
         ' Changes raised before _initialized is True leave the preview untouched.
         If _initialized Then
-            Dim newVal As Boolean = CType(Me.GetContoursCheckBox(), CheckBox).Checked
-            Dim previewBox As PictureBox = Me.GetPreviewPictureBox()
+            Dim newVal As Boolean = CType(Me.ContoursCheckBox, CheckBox).Checked
+            Dim previewBox As PictureBox = Me.PreviewPictureBox
             Reporting.ChartHelpers.ApplyPictureDisplayMode(newVal, previewBox, 0)
-            Me.SetPreviewPictureBox(CType(previewBox, PictureBoxNC))
+            PreviewPictureBox = CType(previewBox, PictureBoxNC)
         End If
     End Sub
 
@@ -241,9 +241,9 @@ Partial Public NotInheritable Class ContourPlotFrm
         ' GraphicsInitType stores nothing.
         Select Case PlotInput.SPL.GraphicsInitType
             Case enuOnTab.ON_TAB_INDEX, enuOnTab.ON_SPLIT
-                Reporting.GlobalSettings.IsPrinting = CType(Me.GetCheckCancelInteractive(), CheckBox).Checked
+                Reporting.GlobalSettings.IsPrinting = CType(Me.CheckCancelInteractive, CheckBox).Checked
             Case enuOnTab.ON_BUTTON
-                Reporting.GlobalSettings.IsSaved = CType(Me.GetCheckCancelInteractive(), CheckBox).Checked
+                Reporting.GlobalSettings.IsSaved = CType(Me.CheckCancelInteractive, CheckBox).Checked
         End Select
     End Sub
 

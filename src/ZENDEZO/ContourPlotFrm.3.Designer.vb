@@ -3,20 +3,14 @@ Partial Class ContourPlotFrm
     Inherits System.Windows.Forms.Form
 
 #Region "Windows Form Designer generated code "
-	Friend WithEvents _label193 As RenlevoControls.LabelNC
-	Friend WithEvents _labelNc54 As RenlevoControls.LabelNC
 	Friend WithEvents _dropDownVLabelWidthSource As RenlevoControls.ComboBoxNC
-	Friend WithEvents _headingUnderline59 As RenlevoControls.HeadingUnderline
 	Friend WithEvents _panel98Nc As RenlevoControls.PanelNC
 	Friend WithEvents _panel99Nc As RenlevoControls.PanelNC
 	Friend WithEvents _sLabelShiftIButton As RenlevoControls.ButtonNC
 	Friend WithEvents _sLabelFontIButton As RenlevoControls.ButtonNC
-	Friend WithEvents _label205 As RenlevoControls.LabelNC
 	Friend WithEvents _checkSLabCustomLayout As RenlevoControls.CheckBoxNC
 	Friend WithEvents _checkSLabCustomFont As RenlevoControls.CheckBoxNC
-	Friend WithEvents _headingUnderline62 As RenlevoControls.HeadingUnderline
 	Friend WithEvents _panel14Nc As RenlevoControls.PanelNC
-	Friend WithEvents _headingUnderline61 As RenlevoControls.HeadingUnderline
 	Friend WithEvents _textBoxValueLineLabel As RenlevoControls.TextBoxNC
 	Friend WithEvents _textBoxRefSymbolLabel As RenlevoControls.TextBoxNC
 	Friend WithEvents _radio25 As RenlevoControls.RadioButtonNC
@@ -25,39 +19,27 @@ Partial Class ContourPlotFrm
 	Friend WithEvents _radio22 As RenlevoControls.RadioButtonNC
 	Friend WithEvents _checkLegendSymbolDisplay As RenlevoControls.CheckBoxNC
 	Friend WithEvents _spinLegendSpacingAfter As RenlevoControls.SpinBoxNC
-	Friend WithEvents _label216 As RenlevoControls.LabelNC
 	Friend WithEvents _spinLegendSpacingBefore As RenlevoControls.SpinBoxNC
-	Friend WithEvents _label217 As RenlevoControls.LabelNC
 	Friend WithEvents _panel134Nc As RenlevoControls.PanelNC
-	Friend WithEvents _headingUnderline65 As RenlevoControls.HeadingUnderline
 	Friend WithEvents _panel133Nc As RenlevoControls.PanelNC
-	Friend WithEvents _headingUnderline64 As RenlevoControls.HeadingUnderline
-	Friend WithEvents _label218 As RenlevoControls.LabelNC
 	Friend WithEvents _spinLegendMarginRight As RenlevoControls.SpinBoxNC
-	Friend WithEvents _label219 As RenlevoControls.LabelNC
-	Friend WithEvents _label220 As RenlevoControls.LabelNC
 	Friend WithEvents _spinLegendMarginTop As RenlevoControls.SpinBoxNC
 	Friend WithEvents _panel136Nc As RenlevoControls.PanelNC
-	Friend WithEvents _headingUnderline67 As RenlevoControls.HeadingUnderline
 	Friend WithEvents _spinBoxNc5 As RenlevoControls.SpinBoxNC
-	Friend WithEvents _label229 As RenlevoControls.LabelNC
 	Friend WithEvents _spinLegMargInBetweenColumns As RenlevoControls.SpinBoxNC
 	Friend WithEvents _spinLegMargInBottom As RenlevoControls.SpinBoxNC
 	Friend WithEvents _spinLegMargInTop As RenlevoControls.SpinBoxNC
 	Friend WithEvents _spinLegMargInRight As RenlevoControls.SpinBoxNC
 	Friend WithEvents _spinLegMargInLeft As RenlevoControls.SpinBoxNC
 	Friend WithEvents _dropDownLegendVertSpacingGrp As RenlevoControls.ComboBoxNC
-	Friend WithEvents _labelNc64 As RenlevoControls.LabelNC
 	Friend WithEvents _dropDownLegendWidthSourceGrp As RenlevoControls.ComboBoxNC
 	Friend WithEvents _dropDownLegendDispLineGrp As RenlevoControls.ComboBoxNC
-	Friend WithEvents _labelNc65 As RenlevoControls.LabelNC
 	Friend WithEvents _checkLegendNewColValue As RenlevoControls.CheckBoxNC
 	Friend WithEvents _checkLegendNewColRefSym As RenlevoControls.CheckBoxNC
 	Friend WithEvents _checkLegendShowGroups As RenlevoControls.CheckBoxNC
 	Friend WithEvents _panel135Nc As RenlevoControls.PanelNC
 	Friend WithEvents _panel140Nc As RenlevoControls.PanelNC
 	Friend WithEvents _spinBoxNc11 As RenlevoControls.SpinBoxNC
-	Friend WithEvents _label222 As RenlevoControls.LabelNC
 #End Region 
 End Class
 End Namespace

@@ -36,71 +36,71 @@ Partial Class ContourPlotFrm
             ' editors here, 1–42 for title, axis and legend label text, 201–208 for tick marks,
             ' 213–235 for reference values, scales and formats, 321–332 for comments and GL, and
             ' 601 for contour lines.
-            Case GetButtonFour2().Name
+            Case ButtonFour2.Name
                 OperationCode = 101
                 iType2 = 2
                 AxisHelper.EditTextLine(iType2, 0, StringTable.ReadString(47473), ContourPlot.Labs.Title1(2), FormType)
-            Case GetButtonSix().Name
+            Case ButtonSix.Name
                 OperationCode = 102
                 iType2 = 2
                 AxisHelper.EditTextLine(iType2, 0, StringTable.ReadString(47510), ContourPlot.Labs.Title2(2), FormType)
-            Case GetButtonFive().Name
+            Case ButtonFive.Name
                 OperationCode = 103
                 iType2 = 3
                 AxisHelper.EditTextLine(iType2, 0, StringTable.ReadString(47547), ContourPlot.Labs.Title1(3), FormType)
-            Case GetButtonThree().Name
+            Case ButtonThree.Name
                 OperationCode = 104
                 iType2 = 3
                 AxisHelper.EditTextLine(iType2, 0, StringTable.ReadString(47590), ContourPlot.Labs.Title2(3), FormType)
-            Case GetButton10().Name
+            Case Button10.Name
                 OperationCode = 105
                 iType2 = 0
                 AxisHelper.EditTextLine(iType2, 1, StringTable.ReadString(47633), ContourPlot.Labs.Title1(0), FormType)
-            Case GetButton8().Name
+            Case Button8.Name
                 OperationCode = 106
                 iType2 = 0
                 AxisHelper.EditTextLine(iType2, 1, StringTable.ReadString(47672), ContourPlot.Labs.Title2(0), FormType)
-            Case GetButton6().Name
+            Case Button6.Name
                 OperationCode = 107
                 iType2 = 1
                 AxisHelper.EditTextLine(iType2, 1, StringTable.ReadString(47711), ContourPlot.Labs.Title1(1), FormType)
-            Case GetButton42().Name
+            Case Button42.Name
                 OperationCode = 108
                 iType2 = 1
                 AxisHelper.EditTextLine(iType2, 1, StringTable.ReadString(47752), ContourPlot.Labs.Title2(1), FormType)
-            Case GetButtonTwo().Name
+            Case ButtonTwo.Name
                 OperationCode = 109
                 iType2 = 0
                 AxisHelper.EditTextLine(iType2, 2, StringTable.ReadString(47793), ContourPlot.Axis(0).Label, FormType)
-            Case GetButtonTwelve().Name
+            Case ButtonTwelve.Name
                 OperationCode = 110
                 iType2 = 1
                 AxisHelper.EditTextLine(iType2, 2, StringTable.ReadString(47838), ContourPlot.Axis(1).Label, FormType)
-            Case GetButtonOne2().Name
+            Case ButtonOne2.Name
                 OperationCode = 111
                 iType2 = 2
                 AxisHelper.EditTextLine(iType2, 0, StringTable.ReadString(47885), ContourPlot.Axis(2).Label, FormType)
-            Case GetButtonTen().Name
+            Case ButtonTen.Name
                 OperationCode = 112
                 iType2 = 3
                 AxisHelper.EditTextLine(iType2, 0, StringTable.ReadString(47928), ContourPlot.Axis(3).Label, FormType)
-            Case GetButtonSeven().Name
+            Case ButtonSeven.Name
                 OperationCode = 113
                 iType2 = 0
                 AxisHelper.EditTextLine(iType2, 13, StringTable.ReadString(47977), ContourPlot.Axis(0).Ref.Label, FormType)
-            Case GetButtonFourteen().Name
+            Case ButtonFourteen.Name
                 OperationCode = 114
                 iType2 = 1
                 AxisHelper.EditTextLine(iType2, 13, StringTable.ReadString(48032), ContourPlot.Axis(1).Ref.Label, FormType)
-            Case GetButtonSixteen().Name
+            Case ButtonSixteen.Name
                 OperationCode = 115
                 iType2 = 2
                 AxisHelper.EditTextLine(iType2, 3, StringTable.ReadString(48089), ContourPlot.Axis(2).Ref.Label, FormType)
-            Case GetButtonEight().Name
+            Case ButtonEight.Name
                 OperationCode = 116
                 iType2 = 3
                 AxisHelper.EditTextLine(iType2, 3, StringTable.ReadString(48142), ContourPlot.Axis(3).Ref.Label, FormType)
-            Case GetButtonNine().Name
+            Case ButtonNine.Name
                 OperationCode = 117
                 iType2 = 2
                 AxisHelper.EditTextLine(iType2, 3, StringTable.ReadString(48201), ContourPlot.Legend.Label, FormType)
@@ -110,49 +110,49 @@ Partial Class ContourPlotFrm
                 AxisHelper.EditTextLine(iType2, 3, StringTable.ReadString(48244), ContourPlot.Legend.Label2, FormType)
             ' Button editors receive the button through cbutton2, and the button is written back
             ' through the matching setter afterwards.
-            Case get_Button02().Name
+            Case Button02.Name
                 OperationCode = 1
-                cbutton2 = get_Button02()
+                cbutton2 = Button02
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Labs.Title1(2), StringTable.ReadString(48287), FormType)
                 Call set_Button02(DirectCast(cbutton2, ButtonNC))
-            Case get_Button04().Name
+            Case Button04.Name
                 OperationCode = 2
-                cbutton2 = get_Button04()
+                cbutton2 = Button04
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Labs.Title2(2), StringTable.ReadString(48354), FormType)
                 Call set_Button04(DirectCast(cbutton2, ButtonNC))
-            Case get_Button05().Name
+            Case Button05.Name
                 OperationCode = 3
-                cbutton2 = get_Button05()
+                cbutton2 = Button05
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Labs.Title1(3), StringTable.ReadString(48421), FormType)
                 Call set_Button05(DirectCast(cbutton2, ButtonNC))
-            Case get_Button03().Name
+            Case Button03.Name
                 OperationCode = 4
-                cbutton2 = get_Button03()
+                cbutton2 = Button03
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Labs.Title2(3), StringTable.ReadString(48494), FormType)
                 Call set_Button03(DirectCast(cbutton2, ButtonNC))
-            Case GetButton11().Name
+            Case Button11.Name
                 OperationCode = 5
-                cbutton2 = GetButton11()
+                cbutton2 = Button11
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Labs.Title1(0), StringTable.ReadString(48567), FormType)
                 Call SetButton11(DirectCast(cbutton2, ButtonNC))
-            Case GetButton9().Name
+            Case Button9.Name
                 OperationCode = 6
-                cbutton2 = GetButton9()
+                cbutton2 = Button9
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Labs.Title2(0), StringTable.ReadString(48636), FormType)
                 Call SetButton9(DirectCast(cbutton2, ButtonNC))
-            Case GetButton7().Name
+            Case Button7.Name
                 OperationCode = 7
-                cbutton2 = GetButton7()
+                cbutton2 = Button7
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Labs.Title1(1), StringTable.ReadString(48705), FormType)
                 Call SetButton7(DirectCast(cbutton2, ButtonNC))
-            Case GetButton5().Name
+            Case Button5.Name
                 OperationCode = 8
-                cbutton2 = GetButton5()
+                cbutton2 = Button5
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Labs.Title2(1), StringTable.ReadString(48776), FormType)
                 Call SetButton52(DirectCast(cbutton2, ButtonNC))
-            Case get_Button01().Name
+            Case Button01.Name
                 OperationCode = 9
-                cbutton2 = get_Button01()
+                cbutton2 = Button01
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.Label, StringTable.ReadString(48847), FormType)
                 Call set_Button01(DirectCast(cbutton2, ButtonNC))
             Case Button02().Name
@@ -160,115 +160,115 @@ Partial Class ContourPlotFrm
                 cbutton2 = Button02()
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.Label2, StringTable.ReadString(48910), FormType)
                 Call Button02(DirectCast(cbutton2, ButtonNC))
-            Case get_Button12().Name
+            Case Button12.Name
                 OperationCode = 10
-                cbutton2 = get_Button12()
+                cbutton2 = Button12
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Axis(0).Ref.Label, StringTable.ReadString(48973), FormType)
                 Call set_Button12(DirectCast(cbutton2, ButtonNC))
-            Case GetButtonFifteen().Name
+            Case ButtonFifteen.Name
                 OperationCode = 11
-                cbutton2 = GetButtonFifteen()
+                cbutton2 = ButtonFifteen
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Axis(1).Ref.Label, StringTable.ReadString(49048), FormType)
                 Call SetButtonFifteen(DirectCast(cbutton2, ButtonNC))
-            Case GetButtonSeventeen().Name
+            Case ButtonSeventeen.Name
                 OperationCode = 12
-                cbutton2 = GetButtonSeventeen()
+                cbutton2 = ButtonSeventeen
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Axis(2).Ref.Label, StringTable.ReadString(49125), FormType)
                 Call SetButtonSeventeen(DirectCast(cbutton2, ButtonNC))
-            Case get_Button13().Name
+            Case Button13.Name
                 OperationCode = 13
-                cbutton2 = get_Button13()
+                cbutton2 = Button13
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Axis(3).Ref.Label, StringTable.ReadString(49198), FormType)
                 Call set_Button13(DirectCast(cbutton2, ButtonNC))
-            Case get_Button06().Name
+            Case Button06.Name
                 OperationCode = 14
-                cbutton2 = get_Button06()
+                cbutton2 = Button06
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Axis(0).Label, StringTable.ReadString(49277), FormType)
                 Call set_Button06(DirectCast(cbutton2, ButtonNC))
-            Case GetButtonThirteen().Name
+            Case ButtonThirteen.Name
                 OperationCode = 15
-                cbutton2 = GetButtonThirteen()
+                cbutton2 = ButtonThirteen
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Axis(1).Label, StringTable.ReadString(49352), FormType)
                 Call SetButtonThirteen(DirectCast(cbutton2, ButtonNC))
-            Case get_Button07().Name
+            Case Button07.Name
                 OperationCode = 16
-                cbutton2 = get_Button07()
+                cbutton2 = Button07
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Axis(2).Label, StringTable.ReadString(49429), FormType)
                 Call set_Button07(DirectCast(cbutton2, ButtonNC))
-            Case GetButtonEleven().Name
+            Case ButtonEleven.Name
                 OperationCode = 17
-                cbutton2 = GetButtonEleven()
+                cbutton2 = ButtonEleven
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Axis(3).Label, StringTable.ReadString(49502), FormType)
                 Call SetButtonEleven(DirectCast(cbutton2, ButtonNC))
-            Case get_ContourButton01().Name
+            Case ContourButton01.Name
                 OperationCode = 18
-                cbutton2 = get_ContourButton01()
+                cbutton2 = ContourButton01
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.GLab(0).TxT, StringTable.ReadString(49581), FormType)
                 Call set_ContourButton01(DirectCast(cbutton2, ButtonNC))
-            Case get_ContourButton03().Name
+            Case ContourButton03.Name
                 OperationCode = 19
                 Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), ContourPlot.Legend.GLab(0).TxT, FormType)
-            Case get_ContourButton02().Name
+            Case ContourButton02.Name
                 OperationCode = 20
                 ' GroupOrder turns the checked-list row into a GLab index: row k reads
                 ' GroupOrder(k + 1). With no row selected, SelectedIndex is -1, so GroupOrder(0)
                 ' is read. GLab(0) has its own buttons above.
                 i = ContourPlot.Legend.GroupOrder(CheckedList03().SelectedIndex + 1)
                 Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & i.ToString & StringTable.ReadString(49740), ContourPlot.Legend.GLab(i).TxT, FormType)
-            Case GetButton13().Name
+            Case Button13.Name
                 OperationCode = 21
                 j = ContourPlot.Legend.GroupOrder(CheckedList03().SelectedIndex + 1)
-                cbutton2 = GetButton13()
+                cbutton2 = Button13
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.GLab(j).TxT, StringTable.ReadString(49713) & j.ToString & StringTable.ReadString(49767), FormType)
                 Call SetButton1(DirectCast(cbutton2, ButtonNC))
-            Case GetButtonFive2().Name
+            Case ButtonFive2.Name
                 OperationCode = 22
                 Call AxisHelper.EditNumberFormat(StringTable.ReadString(137412), ContourPlot.LegendValueFormat, FormType)
-            Case GetButtonSeven2().Name
+            Case ButtonSeven2.Name
                 OperationCode = 23
-                cbutton2 = GetButtonSeven2()
+                cbutton2 = ButtonSeven2
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.TLab(0).TxT, StringTable.ReadString(137453), FormType)
                 Call SetButtonSeven2(DirectCast(cbutton2, ButtonNC))
-            Case GetButtonSix2().Name
+            Case ButtonSix2.Name
                 OperationCode = 24
                 Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(137554), ContourPlot.Legend.TLab(0).TxT, FormType)
-            Case get_ContourButton05().Name
+            Case ContourButton05.Name
                 OperationCode = 26
-                cbutton2 = get_ContourButton05()
+                cbutton2 = ContourButton05
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.VLab(0).TxT, StringTable.ReadString(49932), FormType)
                 Call set_ContourButton05(DirectCast(cbutton2, ButtonNC))
-            Case get_ContourButton09().Name
+            Case ContourButton09.Name
                 OperationCode = 27
                 ' This uses the same row-to-index mapping, for VLab through _vLabOrder and
                 ' CheckedList02.
                 m = _vLabOrder(CheckedList02().SelectedIndex + 1)
-                cbutton2 = get_ContourButton09()
+                cbutton2 = ContourButton09
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.VLab(m).TxT, StringTable.ReadString(50023) & m.ToString & StringTable.ReadString(49767), FormType)
                 Call set_ContourButton09(DirectCast(cbutton2, ButtonNC))
-            Case get_ContourButton04().Name
+            Case ContourButton04.Name
                 OperationCode = 28
                 Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), ContourPlot.Legend.VLab(0).TxT, FormType)
-            Case get_ContourButton08().Name
+            Case ContourButton08.Name
                 OperationCode = 29
                 n = _vLabOrder(CheckedList02().SelectedIndex + 1)
                 Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & n.ToString & StringTable.ReadString(49740), ContourPlot.Legend.VLab(n).TxT, FormType)
-            Case get_ContourButton07().Name
+            Case ContourButton07.Name
                 OperationCode = 30
-                cbutton2 = get_ContourButton07()
+                cbutton2 = ContourButton07
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.SLab(0).TxT, StringTable.ReadString(50121), FormType)
                 Call set_ContourButton07(DirectCast(cbutton2, ButtonNC))
-            Case GetButton24().Name
+            Case Button24.Name
                 OperationCode = 31
                 ' This uses the same row-to-index mapping, for SLab through _sLabOrder and
                 ' CheckedList01.
                 o = _sLabOrder(CheckedList01().SelectedIndex + 1)
-                cbutton2 = GetButton24()
+                cbutton2 = Button24
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.SLab(o).TxT, StringTable.ReadString(50216) & o.ToString & StringTable.ReadString(49767), FormType)
                 Call SetButton2(DirectCast(cbutton2, ButtonNC))
-            Case get_ContourButton06().Name
+            Case ContourButton06.Name
                 OperationCode = 32
                 Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), ContourPlot.Legend.SLab(0).TxT, FormType)
-            Case GetButton12().Name
+            Case Button12.Name
                 OperationCode = 33
                 r = _sLabOrder(CheckedList01().SelectedIndex + 1)
                 Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & r.ToString & StringTable.ReadString(49740), ContourPlot.Legend.SLab(r).TxT, FormType)
@@ -302,70 +302,70 @@ Partial Class ContourPlotFrm
                 OperationCode = 42
                 sIdx2 = _sLabOrder(CheckedList01().SelectedIndex + 1)
                 Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & sIdx2.ToString & StringTable.ReadString(50403), ContourPlot.Legend.SLab(sIdx2).Title, FormType)
-            Case get_Button10().Name
+            Case Button10.Name
                 OperationCode = 201
                 iType2 = 0
-                cbutton2 = get_Button10()
+                cbutton2 = Button10
                 textname = StringTable.ReadString(50646)
                 ' The tick-mark editors pass 0 as the second-last argument for axes 0 and 1, and 1
                 ' for axes 2 and 3.
                 Call AxisHelper.EditTickmarks(iType2, cbutton2, ContourPlot.Axis(0).Line, ContourPlot.Axis(0).TickMajor, textname, 0, FormType)
                 Call set_Button10(DirectCast(cbutton2, ButtonNC))
-            Case get_Button11().Name
+            Case Button11.Name
                 OperationCode = 202
                 iType2 = 0
-                cbutton2 = get_Button11()
+                cbutton2 = Button11
                 textname = StringTable.ReadString(50695)
                 Call AxisHelper.EditTickmarks(iType2, cbutton2, ContourPlot.Axis(0).Line, ContourPlot.Axis(0).TickMinor, textname, 0, FormType)
                 Call set_Button11(DirectCast(cbutton2, ButtonNC))
-            Case GetButtonNineteen().Name
+            Case ButtonNineteen.Name
                 OperationCode = 203
                 iType2 = 0
-                cbutton2 = GetButtonNineteen()
+                cbutton2 = ButtonNineteen
                 textname = StringTable.ReadString(50744)
                 Call AxisHelper.EditTickmarks(iType2, cbutton2, ContourPlot.Axis(1).Line, ContourPlot.Axis(1).TickMajor, textname, 0, FormType)
                 Call SetButton13(DirectCast(cbutton2, ButtonNC))
-            Case GetButtonEighteen().Name
+            Case ButtonEighteen.Name
                 OperationCode = 204
                 iType2 = 0
-                cbutton2 = GetButtonEighteen()
+                cbutton2 = ButtonEighteen
                 textname = StringTable.ReadString(50795)
                 Call AxisHelper.EditTickmarks(iType2, cbutton2, ContourPlot.Axis(1).Line, ContourPlot.Axis(1).TickMinor, textname, 0, FormType)
                 Call SetButtonEighteen(DirectCast(cbutton2, ButtonNC))
-            Case get_Button09().Name
+            Case Button09.Name
                 OperationCode = 205
                 iType2 = 0
-                cbutton2 = get_Button09()
+                cbutton2 = Button09
                 textname = StringTable.ReadString(50846)
                 Call AxisHelper.EditTickmarks(iType2, cbutton2, ContourPlot.Axis(2).Line, ContourPlot.Axis(2).TickMajor, textname, 1, FormType)
                 Call set_Button09(DirectCast(cbutton2, ButtonNC))
-            Case get_Button08().Name
+            Case Button08.Name
                 OperationCode = 206
                 iType2 = 0
-                cbutton2 = get_Button08()
+                cbutton2 = Button08
                 textname = StringTable.ReadString(50893)
                 Call AxisHelper.EditTickmarks(iType2, cbutton2, ContourPlot.Axis(2).Line, ContourPlot.Axis(2).TickMinor, textname, 1, FormType)
                 Call set_Button08(DirectCast(cbutton2, ButtonNC))
-            Case GetButton32().Name
+            Case Button32.Name
                 OperationCode = 207
                 iType2 = 0
-                cbutton2 = GetButton32()
+                cbutton2 = Button32
                 textname = StringTable.ReadString(50940)
                 Call AxisHelper.EditTickmarks(iType2, cbutton2, ContourPlot.Axis(3).Line, ContourPlot.Axis(3).TickMajor, textname, 1, FormType)
                 Call SetButton3(DirectCast(cbutton2, ButtonNC))
-            Case GetButton23().Name
+            Case Button23.Name
                 OperationCode = 208
                 iType2 = 0
-                cbutton2 = GetButton23()
+                cbutton2 = Button23
                 textname = StringTable.ReadString(50993)
                 Call AxisHelper.EditTickmarks(iType2, cbutton2, ContourPlot.Axis(3).Line, ContourPlot.Axis(3).TickMinor, textname, 1, FormType)
                 Call SetButton22(DirectCast(cbutton2, ButtonNC))
-            Case get_Button49().Name
+            Case Button49.Name
                 OperationCode = 213
-                cbutton2 = get_Button49()
+                cbutton2 = Button49
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.ContourValLabs.RefVals(0).RefValTxt, StringTable.ReadString(137625), FormType)
                 Call set_Button49(DirectCast(cbutton2, ButtonNC))
-            Case get_Button48().Name
+            Case Button48.Name
                 OperationCode = 215
                 Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(137662), ContourPlot.ContourValLabs.RefVals(0).RefValTxt, FormType)
             ' Both buttons open the one scale editor for axes 2 and 3, together with their shared
@@ -380,13 +380,13 @@ Partial Class ContourPlotFrm
                 OperationCode = 218
                 textname = StringTable.ReadString(51463)
                 Call AxisHelper.EditAxisScale(ContourPlot.Axis(0), ContourPlot.Axis(1), _majorTicksAxis01, _minorTicksAxis01, textname, FormType, False)
-            Case GetButton43().Name
+            Case Button43.Name
                 OperationCode = 219
                 textname = StringTable.ReadString(51528)
                 Call PlotFormFactory.ShowAxisExtendDialog(ContourPlot.Meta, textname, FormType)
             ' This opens the same dialog with the same caption as the case above; only
             ' OperationCode differs (220 against 219).
-            Case GetButton33().Name
+            Case Button33.Name
                 OperationCode = 220
                 textname = StringTable.ReadString(51528)
                 Call PlotFormFactory.ShowAxisExtendDialog(ContourPlot.Meta, textname, FormType)
@@ -402,34 +402,34 @@ Partial Class ContourPlotFrm
             Case GetButtonFour().Name
                 OperationCode = 233
                 Call AxisHelper.EditNumberFormat(StringTable.ReadString(51652), ContourPlot.Axis(3).Ref.Format, FormType)
-            Case get_Button47().Name
+            Case Button47.Name
                 OperationCode = 235
                 Call AxisHelper.EditNumberFormat(StringTable.ReadString(137703), ContourPlot.ContourValLabs.Format, FormType)
-            Case GetButton4().Name
+            Case Button4.Name
                 OperationCode = 321
-                cbutton2 = GetButton4()
+                cbutton2 = Button4
                 ' Comment rows map to Comments(row + 1).
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Labs.Comments(CheckedList06().SelectedIndex + 1), StringTable.ReadString(51897), FormType)
                 Call SetButton43(DirectCast(cbutton2, ButtonNC))
-            Case GetButtonNCSlot90().Name
+            Case ButtonNCSlot90.Name
                 OperationCode = 330
-                cbutton2 = GetButtonNCSlot90()
+                cbutton2 = ButtonNCSlot90
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.GL.Title, StringTable.ReadString(137730), FormType)
                 Call SetButtonNCSlot91(DirectCast(cbutton2, ButtonNC))
-            Case GetButtonNCSlot30().Name
+            Case ButtonNCSlot30.Name
                 OperationCode = 331
-                cbutton2 = GetButtonNCSlot30()
+                cbutton2 = ButtonNCSlot30
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.GL.Label, StringTable.ReadString(137817), FormType)
                 Call SetButtonNCSlot31(DirectCast(cbutton2, ButtonNC))
-            Case get_Button15().Name
+            Case Button15.Name
                 OperationCode = 332
                 Call AxisHelper.EditNumberFormat(StringTable.ReadString(137904), ContourPlot.GL.LabelFormat, FormType)
-            Case get_Button41().Name
+            Case Button41.Name
                 OperationCode = 601
                 Call AxisHelper.ShowLineFormDialog(StringTable.ReadString(137959), ContourPlot.ContourLines.Line, ContourPlot.ContourLines.LineAddEnds, FormType)
             ' The add, delete and reorder cases set no OperationCode, so it keeps the value from
             ' the last editor click.
-            Case GetButton22().Name
+            Case Button22.Name
                 ' NumLines is used as the upper bound of Line, which holds indexes 0..NumLines.
                 ' ReDim Preserve grows it by one and keeps the existing lines.
                 ContourPlot.NumLines = ContourPlot.NumLines + 1
@@ -482,7 +482,7 @@ Partial Class ContourPlotFrm
                 ' NumLines - 1.
                 Call PopulateLineList(ContourPlot.NumLines - 1)
                 Call PopulateLegendLabelList(ContourPlot.NumLines - 1)
-            Case GetButtonF().Name
+            Case ButtonF.Name
                 ' Lists map row k to array index k + 1.
                 jin = CheckedList04().SelectedIndex + 1
                 If ContourPlot.NumLines > 1 And jin >= 0 Then
@@ -493,7 +493,7 @@ Partial Class ContourPlotFrm
                     Call PopulateLineList(ContourPlot.NumLines - 1)
                     Call PopulateLegendLabelList(ContourPlot.NumLines - 1)
                 End If
-            Case GetButton3().Name
+            Case Button3.Name
                 ContourPlot.Labs.NumComments = ContourPlot.Labs.NumComments + 1
                 ReDim Preserve ContourPlot.Labs.Comments(ContourPlot.Labs.NumComments)
                 ' The new comment copies the current last comment. Only the position and rotation
@@ -512,7 +512,7 @@ Partial Class ContourPlotFrm
                     .Text = StringTable.ReadString(54920) & ContourPlot.Labs.NumComments.ToString
                 End With
                 Call PopulateCommentList(ContourPlot.Labs.NumComments - 1)
-            Case GetButtonH().Name
+            Case ButtonH.Name
                 kin = CheckedList06().SelectedIndex + 1
                 ' Deletion needs more than one comment. Afterwards the list is refreshed at kin -
                 ' 1, the row the removed comment occupied.
@@ -520,7 +520,7 @@ Partial Class ContourPlotFrm
                     Call PlotFormFactory.RemoveArrayItem(ContourPlot.Labs.NumComments, kin, ContourPlot.Labs.Comments)
                     Call PopulateCommentList(kin - 1)
                 End If
-            Case GetButton53().Name
+            Case Button53.Name
                 ' jst is read before the arrays grow and is used only for the group list refresh.
                 jst = CheckedList05().SelectedIndex + 1
                 ' Group and Value are sized by NumGroups and Ref by NumRefs. Both counts rise by
@@ -543,7 +543,7 @@ Partial Class ContourPlotFrm
                 PlotRenderer3.ConfigureLegendGroup(4, ContourPlot.ExtraSymbols.NumRefs, ContourPlot.Legend.SLab(ContourPlot.ExtraSymbols.NumRefs))
                 Call PopulateSymbolGroupList(jst)
                 Call PopulateRefSymbolList(ContourPlot.ExtraSymbols.NumRefs)
-            Case GetButtonG().Name
+            Case ButtonG.Name
                 jstart = CheckedList05().SelectedIndex + 1
                 NumberOfGroups = ContourPlot.ExtraSymbols.NumGroups
                 jinstart = jstart
@@ -565,7 +565,7 @@ Partial Class ContourPlotFrm
                     Call PopulateSymbolGroupList(jinstart)
                     Call PopulateRefSymbolList(jinstart)
                 End If
-            Case GetButtonC().Name
+            Case ButtonC.Name
                 ' Positions are the row plus 1. Position 1 is already the top and 0 means no row
                 ' is selected, so neither one moves, and TF = False skips the redraw.
                 CurrLegVt = CheckedList03().SelectedIndex + 1
@@ -584,7 +584,7 @@ Partial Class ContourPlotFrm
                         Call CheckedList03(cklist)
                         _boolSetting6 = False
                 End Select
-            Case GetButtonB().Name
+            Case ButtonB.Name
                 NumSyms = ContourPlot.NumSyms
                 CurrLegVtDown = CheckedList03().SelectedIndex + 1
                 ' The last position, NumSyms, cannot move down, and TF = False skips the redraw.
@@ -599,35 +599,35 @@ Partial Class ContourPlotFrm
                         Call CheckedList03(cklist)
                         _boolSetting6 = False
                 End Select
-            Case GetButtonE().Name
+            Case ButtonE.Name
                 lstBox = GetListBox()
                 ' TF is passed to ShiftSelectedItems, and its value afterwards decides the redraw.
                 ' The first argument picks the shift: 0 and 1 for the entry-order list, 0–3 for
                 ' the order list below.
                 Call PlotRenderer3.ShiftSelectedItems(0, ContourPlot.Legend.NumEntryOrder, ContourPlot.Legend.EntryOrder, lstBox, TF)
                 Call SetListBox(lstBox)
-            Case GetButtonD().Name
+            Case ButtonD.Name
                 lstBox = GetListBox()
                 Call PlotRenderer3.ShiftSelectedItems(1, ContourPlot.Legend.NumEntryOrder, ContourPlot.Legend.EntryOrder, lstBox, TF)
                 Call SetListBox(lstBox)
-            Case GetButtonJ().Name
+            Case ButtonJ.Name
                 lstBox = GetListBoxB()
                 Call PlotRenderer3.ShiftSelectedItems(0, ContourPlot.NumOrder, ContourPlot.Order, lstBox, TF)
                 Call SetListBoxB(lstBox)
-            Case GetButtonI().Name
+            Case ButtonI.Name
                 lstBox = GetListBoxB()
                 Call PlotRenderer3.ShiftSelectedItems(1, ContourPlot.NumOrder, ContourPlot.Order, lstBox, TF)
                 Call SetListBoxB(lstBox)
-            Case GetButtonL().Name
+            Case ButtonL.Name
                 lstBox = GetListBoxB()
                 Call PlotRenderer3.ShiftSelectedItems(2, ContourPlot.NumOrder, ContourPlot.Order, lstBox, TF)
                 Call SetListBoxB(lstBox)
-            Case GetButtonK().Name
+            Case ButtonK.Name
                 lstBox = GetListBoxB()
                 Call PlotRenderer3.ShiftSelectedItems(3, ContourPlot.NumOrder, ContourPlot.Order, lstBox, TF)
                 Call SetListBoxB(lstBox)
             ' This case only flags the data limits as changed, then reaches the redraw at the end.
-            Case GetExportButton().Name
+            Case ExportButton.Name
                 _dataLimitsChanged = 1
             ' An unmatched button also redraws, since TF stays True.
             Case Else

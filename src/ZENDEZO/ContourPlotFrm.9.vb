@@ -26,10 +26,10 @@ Partial Public Class ContourPlotFrm
 					' e.NewValue. List positions are zero-based; GroupOrder is one-based and maps
 					' a position to its GLab index.
 					ContourPlot.Legend.GLab(ContourPlot.Legend.GroupOrder(e.Index + 1)).Show = LegType.Hide 'This is on or off
-					get_ContourPanel05().Enabled = False 'Unchecked
+					ContourPanel05.Enabled = False 'Unchecked
 				Else
 					ContourPlot.Legend.GLab(ContourPlot.Legend.GroupOrder(e.Index + 1)).Show = LegType.Show
-					get_ContourPanel05().Enabled = True
+					ContourPanel05.Enabled = True
 				End If
 				StartPlotWorker()
 				''''''''''''''''''''''''''''''''''
@@ -40,10 +40,10 @@ Partial Public Class ContourPlotFrm
 				If Index <= ContourPlot.Legend.NumVLab And Index > 0 Then
 					If e.NewValue = CheckState.Unchecked Then
 						ContourPlot.Legend.VLab(Index).Show = LegType.Hide
-						get_ContourPanel09().Enabled = False
+						ContourPanel09.Enabled = False
 					Else
 						ContourPlot.Legend.VLab(Index).Show = LegType.Show
-						get_ContourPanel09().Enabled = True
+						ContourPanel09.Enabled = True
 					End If
 					StartPlotWorker()
 				End If
@@ -121,12 +121,12 @@ Partial Public Class ContourPlotFrm
 				Dim k As Integer
 				Dim Pn As Integer 'Pane Number
 				Select Case TextBoxName
-					Case get_TextBox24().Name 'Custom Values for contour
-						ContourPlot.CustomContourVals = get_TextBox24().Text
-					Case get_TextBox30().Name
-						ContourPlot.ZAxis.Ref.MinHold = get_TextBox30().Text
-					Case get_TextBox28().Name
-						ContourPlot.ZAxis.Ref.MaxHold = get_TextBox28().Text
+					Case TextBox24.Name 'Custom Values for contour
+						ContourPlot.CustomContourVals = TextBox24.Text
+					Case TextBox30.Name
+						ContourPlot.ZAxis.Ref.MinHold = TextBox30.Text
+					Case TextBox28.Name
+						ContourPlot.ZAxis.Ref.MaxHold = TextBox28.Text
 					Case GetTextBox4().Name 'Usual line from values (X1,Y1) to (X2,Y2), with NumLines
 						' SelectedIndex + 1 turns the zero-based list selection into the one-based
 						' Line index.
@@ -160,9 +160,9 @@ Partial Public Class ContourPlotFrm
 							.LocationY = GetTextBox8().Text
 						End With
 
-					Case get_ContourTextBox01().Name 'For labels
+					Case ContourTextBox01.Name 'For labels
 						Pn = ContourPlot.Legend.GroupOrder(CheckedList03().SelectedIndex + 1)
-						ContourPlot.Legend.GLab(Pn).TxT.Text = get_ContourTextBox01().Text
+						ContourPlot.Legend.GLab(Pn).TxT.Text = ContourTextBox01.Text
 					Case GetTextBox1().Name
 						ContourPlot.Legend.VLab(_vLabOrder(CheckedList02().SelectedIndex + 1)).TxT.Text = GetTextBox1().Text
 					Case GetTextBox2().Name
@@ -188,10 +188,10 @@ Partial Public Class ContourPlotFrm
 						Else
 							ContourPlot.GradientRangeCustomMax = 0
 						End If
-					Case GetTextBoxNCSlot70().Name
-						ContourPlot.GradientLegend.LabelNumberMin = GetTextBoxNCSlot70().Text
-					Case GetTextBoxNCSlot66().Name
-						ContourPlot.GradientLegend.LabelNumberMax = GetTextBoxNCSlot66().Text
+					Case TextBoxNCSlot70.Name
+						ContourPlot.GradientLegend.LabelNumberMin = TextBoxNCSlot70.Text
+					Case TextBoxNCSlot66.Name
+						ContourPlot.GradientLegend.LabelNumberMax = TextBoxNCSlot66.Text
 					Case GetTextBoxNCSlot60().Name
 						ContourPlot.GradientLegend.LabelList = GetTextBoxNCSlot60().Text
 					Case Else
