@@ -27,114 +27,114 @@ Partial Public NotInheritable Class QCPlotFrm
             ' item selected, SelectedIndex is -1 and element 0 of the map is read.
             Plot.Legend.TLab(_labelIndexMap(GetCheckedListBox1().SelectedIndex + 1)).TxT.Text = GetComboBoxNc4().Text
 
-        ElseIf ComboName = GetComboBox31().Name Then
-            Plot.Axis(0).Label.Text = GetComboBox31().Text
+        ElseIf ComboName = ComboBox31.Name Then
+            Plot.Axis(0).Label.Text = ComboBox31.Text
 
-        ElseIf ComboName = GetEx1LabelCombo().Name Then
-            Plot.Axis(1).Label.Text = GetEx1LabelCombo().Text
+        ElseIf ComboName = Ex1LabelCombo.Name Then
+            Plot.Axis(1).Label.Text = Ex1LabelCombo.Text
 
-        ElseIf ComboName = GetComboBox33().Name Then
-            Plot.Axis(2).Label.Text = GetComboBox33().Text
+        ElseIf ComboName = ComboBox33.Name Then
+            Plot.Axis(2).Label.Text = ComboBox33.Text
 
-        ElseIf ComboName = GetEx3LabelCombo().Name Then
-            Plot.Axis(3).Label.Text = GetEx3LabelCombo().Text
+        ElseIf ComboName = Ex3LabelCombo.Name Then
+            Plot.Axis(3).Label.Text = Ex3LabelCombo.Text
 
         ElseIf ComboName = GetComboBox17().Name Then
             Plot.Labs.Title1(2).Text = GetComboBox17().Text
 
-        ElseIf ComboName = GetComboBox14().Name Then
-            Plot.Labs.Title2(2).Text = GetComboBox14().Text
+        ElseIf ComboName = ComboBox14.Name Then
+            Plot.Labs.Title2(2).Text = ComboBox14.Text
 
-        ElseIf ComboName = GetComboBox132().Name Then
-            Plot.Labs.Title1(3).Text = GetComboBox132().Text
+        ElseIf ComboName = ComboBox132.Name Then
+            Plot.Labs.Title1(3).Text = ComboBox132.Text
 
-        ElseIf ComboName = GetComboBox112().Name Then
-            Plot.Labs.Title2(3).Text = GetComboBox112().Text
+        ElseIf ComboName = ComboBox112.Name Then
+            Plot.Labs.Title2(3).Text = ComboBox112.Text
 
-        ElseIf ComboName = GetNcComboBox18().Name Then
-            Plot.Labs.Title1(0).Text = GetNcComboBox18().Text
+        ElseIf ComboName = NcComboBox18.Name Then
+            Plot.Labs.Title1(0).Text = NcComboBox18.Text
 
-        ElseIf ComboName = GetNcComboBox15().Name Then
-            Plot.Labs.Title2(0).Text = GetNcComboBox15().Text
+        ElseIf ComboName = NcComboBox15.Name Then
+            Plot.Labs.Title2(0).Text = NcComboBox15.Text
 
-        ElseIf ComboName = GetNcComboBox10().Name Then
-            Plot.Labs.Title1(1).Text = GetNcComboBox10().Text
+        ElseIf ComboName = NcComboBox10.Name Then
+            Plot.Labs.Title1(1).Text = NcComboBox10.Text
 
-        ElseIf ComboName = GetNcComboBox07().Name Then
-            Plot.Labs.Title2(1).Text = GetNcComboBox07().Text
+        ElseIf ComboName = NcComboBox07.Name Then
+            Plot.Labs.Title2(1).Text = NcComboBox07.Text
 
-        ElseIf ComboName = GetComboBox04().Name Then
-            Plot.Legend.Label.Text = GetComboBox04().Text
+        ElseIf ComboName = ComboBox04.Name Then
+            Plot.Legend.Label.Text = ComboBox04.Text
 
-        ElseIf ComboName = GetComboBoxNC7().Name Then
-            Plot.Legend.Label2.Text = GetComboBoxNC7().Text
+        ElseIf ComboName = ComboBoxNC7.Name Then
+            Plot.Legend.Label2.Text = ComboBoxNC7.Text
 
-        ElseIf ComboName = GetComboBox9().Name Then
-            Plot.Axis(0).Ref.MaxHold = GetComboBox9().Text
+        ElseIf ComboName = ComboBox9.Name Then
+            Plot.Axis(0).Ref.MaxHold = ComboBox9.Text
             ' Axes 0 and 1 share one pair of reference lines, so both hold the same value. For
             ' example, typing 5 sets MaxHold to 5 on both axes.
             Plot.Axis(1).Ref.MaxHold = Plot.Axis(0).Ref.MaxHold
 
-        ElseIf ComboName = GetComboBox10().Name Then
-            Plot.Axis(0).Ref.MinHold = GetComboBox10().Text
+        ElseIf ComboName = ComboBox10.Name Then
+            Plot.Axis(0).Ref.MinHold = ComboBox10.Text
             Plot.Axis(1).Ref.MinHold = Plot.Axis(0).Ref.MinHold
 
-        ElseIf ComboName = GetComboBox7().Name Then
-            Plot.Axis(3).Ref.MaxHold = GetComboBox7().Text
+        ElseIf ComboName = ComboBox7.Name Then
+            Plot.Axis(3).Ref.MaxHold = ComboBox7.Text
             ' Axes 3 and 2 share reference lines the same way, with axis 3 as the source.
             Plot.Axis(2).Ref.MaxHold = Plot.Axis(3).Ref.MaxHold
 
-        ElseIf ComboName = GetComboBox8().Name Then
-            Plot.Axis(3).Ref.MinHold = GetComboBox8().Text
+        ElseIf ComboName = ComboBox8.Name Then
+            Plot.Axis(3).Ref.MinHold = ComboBox8.Text
             Plot.Axis(2).Ref.MinHold = Plot.Axis(3).Ref.MinHold
 
-        ElseIf ComboName = GetEx0MaxLineStrCombo().Name Then
-            Plot.Axis(0).Ref.MaxLineStr = GetEx0MaxLineStrCombo().Text
+        ElseIf ComboName = Ex0MaxLineStrCombo.Name Then
+            Plot.Axis(0).Ref.MaxLineStr = Ex0MaxLineStrCombo.Text
             Plot.Axis(1).Ref.MaxLineStr = Plot.Axis(0).Ref.MaxLineStr
 
-        ElseIf ComboName = GetEx0MinLineStrCombo().Name Then
-            Plot.Axis(0).Ref.MinLineStr = GetEx0MinLineStrCombo().Text
+        ElseIf ComboName = Ex0MinLineStrCombo.Name Then
+            Plot.Axis(0).Ref.MinLineStr = Ex0MinLineStrCombo.Text
             Plot.Axis(1).Ref.MinLineStr = Plot.Axis(0).Ref.MinLineStr
 
-        ElseIf ComboName = GetComboBox11().Name Then
-            Plot.Axis(3).Ref.MaxLineStr = GetComboBox11().Text
+        ElseIf ComboName = ComboBox11.Name Then
+            Plot.Axis(3).Ref.MaxLineStr = ComboBox11.Text
             Plot.Axis(2).Ref.MaxLineStr = Plot.Axis(3).Ref.MaxLineStr
 
-        ElseIf ComboName = GetComboBox12().Name Then
-            Plot.Axis(3).Ref.MinLineStr = GetComboBox12().Text
+        ElseIf ComboName = ComboBox12.Name Then
+            Plot.Axis(3).Ref.MinLineStr = ComboBox12.Text
             Plot.Axis(2).Ref.MinLineStr = Plot.Axis(3).Ref.MinLineStr
 
-        ElseIf ComboName = GetEx3CrossesAxisCombo().Name Then
-            Plot.Axis(3).CrossesAxis = GetEx3CrossesAxisCombo().Text
+        ElseIf ComboName = Ex3CrossesAxisCombo.Name Then
+            Plot.Axis(3).CrossesAxis = Ex3CrossesAxisCombo.Text
 
-        ElseIf ComboName = GetEx2CrossesAxisCombo().Name Then
-            Plot.Axis(2).CrossesAxis = GetEx2CrossesAxisCombo().Text
+        ElseIf ComboName = Ex2CrossesAxisCombo.Name Then
+            Plot.Axis(2).CrossesAxis = Ex2CrossesAxisCombo.Text
 
-        ElseIf ComboName = GetEx0CrossesAxisCombo().Name Then
-            Plot.Axis(0).CrossesAxis = GetEx0CrossesAxisCombo().Text
+        ElseIf ComboName = Ex0CrossesAxisCombo.Name Then
+            Plot.Axis(0).CrossesAxis = Ex0CrossesAxisCombo.Text
 
-        ElseIf ComboName = GetEx1CrossesAxisCombo().Name Then
-            Plot.Axis(1).CrossesAxis = GetEx1CrossesAxisCombo().Text
+        ElseIf ComboName = Ex1CrossesAxisCombo.Name Then
+            Plot.Axis(1).CrossesAxis = Ex1CrossesAxisCombo.Text
 
-        ElseIf ComboName = GetComboBox42().Name Then
+        ElseIf ComboName = ComboBox42.Name Then
             ' Only the four axis-limit boxes set this flag.
             _isInitialized = True
-            Plot.Ex.XMin = SpecialFunctions.ToDouble2(GetComboBox42().Text)
+            Plot.Ex.XMin = SpecialFunctions.ToDouble2(ComboBox42.Text)
 
-        ElseIf ComboName = GetComboBox32().Name Then
+        ElseIf ComboName = ComboBox32.Name Then
             _isInitialized = True
-            Plot.Ex.XMax = SpecialFunctions.ToDouble2(GetComboBox32().Text)
+            Plot.Ex.XMax = SpecialFunctions.ToDouble2(ComboBox32.Text)
 
-        ElseIf ComboName = GetComboBox1().Name Then
+        ElseIf ComboName = ComboBox1.Name Then
             _isInitialized = True
-            Plot.Ex.YMin = SpecialFunctions.ToDouble2(GetComboBox1().Text)
+            Plot.Ex.YMin = SpecialFunctions.ToDouble2(ComboBox1.Text)
 
-        ElseIf ComboName = GetComboBox2().Name Then
+        ElseIf ComboName = ComboBox2.Name Then
             _isInitialized = True
-            Plot.Ex.YMax = SpecialFunctions.ToDouble2(GetComboBox2().Text)
+            Plot.Ex.YMax = SpecialFunctions.ToDouble2(ComboBox2.Text)
 
-        ElseIf ComboName = GetBottomGridLine1Combo().Name Then
-            Plot.GridLine1(0).Txt = GetBottomGridLine1Combo().Text
+        ElseIf ComboName = BottomGridLine1Combo.Name Then
+            Plot.GridLine1(0).Txt = BottomGridLine1Combo.Text
             ' One call rebuilds the extra lines from both the bottom (index 0) and left (index 1)
             ' grid line pairs, so every grid line box repeats it in full, and the legend labels
             ' are rebuilt afterwards.
@@ -142,20 +142,20 @@ Partial Public NotInheritable Class QCPlotFrm
               Plot.GridLine2(0), Plot.GridLineStage(0), Plot.GridLine1(1), Plot.GridLine2(1))
             RebuildLegendLabels()
 
-        ElseIf ComboName = GetBottomGridLine2Combo().Name Then
-            Plot.GridLine2(0).Txt = GetBottomGridLine2Combo().Text
+        ElseIf ComboName = BottomGridLine2Combo.Name Then
+            Plot.GridLine2(0).Txt = BottomGridLine2Combo.Text
             PlotFormFactory.BuildExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), _
               Plot.GridLine2(0), Plot.GridLineStage(0), Plot.GridLine1(1), Plot.GridLine2(1))
             RebuildLegendLabels()
 
-        ElseIf ComboName = GetLeftGridLine1Combo().Name Then
-            Plot.GridLine1(1).Txt = GetLeftGridLine1Combo().Text
+        ElseIf ComboName = LeftGridLine1Combo.Name Then
+            Plot.GridLine1(1).Txt = LeftGridLine1Combo.Text
             PlotFormFactory.BuildExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), _
               Plot.GridLine2(0), Plot.GridLineStage(0), Plot.GridLine1(1), Plot.GridLine2(1))
             RebuildLegendLabels()
 
-        ElseIf ComboName = GetLeftGridLine2Combo().Name Then
-            Plot.GridLine2(1).Txt = GetLeftGridLine2Combo().Text
+        ElseIf ComboName = LeftGridLine2Combo.Name Then
+            Plot.GridLine2(1).Txt = LeftGridLine2Combo.Text
             PlotFormFactory.BuildExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), _
               Plot.GridLine2(0), Plot.GridLineStage(0), Plot.GridLine1(1), Plot.GridLine2(1))
             RebuildLegendLabels()

@@ -26,52 +26,52 @@ Partial Public NotInheritable Class QCPlotFrm
                 Plot.Labs.Comments(GetCheckedListFive().SelectedIndex + 1).ShiftV(Plot.Labs.Comments(GetCheckedListFive().SelectedIndex + 1).LayType) = GetSpinBox2().Value
             Case GetSpinBox3().Name
                 Plot.Labs.Comments(GetCheckedListFive().SelectedIndex + 1).ShiftH(Plot.Labs.Comments(GetCheckedListFive().SelectedIndex + 1).LayType) = GetSpinBox3().Value
-            Case GetMaxSpinBox().Name
+            Case MaxSpinBox.Name
                 ' With Option Strict Off, each spin value is converted implicitly to the target
                 ' property's type.
-                Plot.PD.DataWidth = GetMaxSpinBox().Value
-            Case GetStepSpinBox().Name
-                Plot.PD.DataHeight = GetStepSpinBox().Value
-            Case GetSpinBoxNC6().Name
-                Plot.Legend.MarginInside(0) = GetSpinBoxNC6().Value
-            Case GetSpinBoxNC52().Name
-                Plot.Legend.MarginInside(1) = GetSpinBoxNC52().Value
-            Case GetSpinBoxNC4().Name
-                Plot.Legend.MarginInside(2) = GetSpinBoxNC4().Value
-            Case GetSpinBoxNC32().Name
-                Plot.Legend.MarginInside(3) = GetSpinBoxNC32().Value
-            Case GetSpinBoxNC2().Name
-                Plot.Legend.MarginInsideBetweenColumns = GetSpinBoxNC2().Value
-            Case GetSpinBoxNC14().Name
-                Plot.Legend.MarginBetweenRowSections = GetSpinBoxNC14().Value
-            Case GetSpinBoxNC9().Name
-                Plot.Legend.MarginInsideBetweenSymText = GetSpinBoxNC9().Value
-            Case GetLineWidthSpinBox().Name
-                Plot.Legend.Margin(0) = GetLineWidthSpinBox().Value
-            Case GetSpinBoxNC13().Name
-                Plot.Legend.Margin(1) = GetSpinBoxNC13().Value
-            Case GetSpinBoxNC15().Name
-                Plot.Legend.Margin(2) = GetSpinBoxNC15().Value
-            Case GetSpinBoxNC1().Name
-                Plot.Legend.Margin(3) = GetSpinBoxNC1().Value
-            Case GetSpinBoxNC92().Name
-                Plot.Legend.SpacingAfter = GetSpinBoxNC92().Value
-            Case GetSpinBoxNC112().Name
-                Plot.Legend.SpacingBefore = GetSpinBoxNC112().Value
-            Case GetMinSpinBox().Name
-                Plot.Legend.ShiftV = GetMinSpinBox().Value
-            Case GetZoomSpinBox().Name
-                Plot.Legend.ShiftH = GetZoomSpinBox().Value
-            Case GetSpinBoxNC8().Name
+                Plot.PD.DataWidth = MaxSpinBox.Value
+            Case StepSpinBox.Name
+                Plot.PD.DataHeight = StepSpinBox.Value
+            Case SpinBoxNC6.Name
+                Plot.Legend.MarginInside(0) = SpinBoxNC6.Value
+            Case SpinBoxNC52.Name
+                Plot.Legend.MarginInside(1) = SpinBoxNC52.Value
+            Case SpinBoxNC4.Name
+                Plot.Legend.MarginInside(2) = SpinBoxNC4.Value
+            Case SpinBoxNC32.Name
+                Plot.Legend.MarginInside(3) = SpinBoxNC32.Value
+            Case SpinBoxNC2.Name
+                Plot.Legend.MarginInsideBetweenColumns = SpinBoxNC2.Value
+            Case SpinBoxNC14.Name
+                Plot.Legend.MarginBetweenRowSections = SpinBoxNC14.Value
+            Case SpinBoxNC9.Name
+                Plot.Legend.MarginInsideBetweenSymText = SpinBoxNC9.Value
+            Case LineWidthSpinBox.Name
+                Plot.Legend.Margin(0) = LineWidthSpinBox.Value
+            Case SpinBoxNC13.Name
+                Plot.Legend.Margin(1) = SpinBoxNC13.Value
+            Case SpinBoxNC15.Name
+                Plot.Legend.Margin(2) = SpinBoxNC15.Value
+            Case SpinBoxNC1.Name
+                Plot.Legend.Margin(3) = SpinBoxNC1.Value
+            Case SpinBoxNC92.Name
+                Plot.Legend.SpacingAfter = SpinBoxNC92.Value
+            Case SpinBoxNC112.Name
+                Plot.Legend.SpacingBefore = SpinBoxNC112.Value
+            Case MinSpinBox.Name
+                Plot.Legend.ShiftV = MinSpinBox.Value
+            Case ZoomSpinBox.Name
+                Plot.Legend.ShiftH = ZoomSpinBox.Value
+            Case SpinBoxNC8.Name
                 ' Index 0 is edited by its own box, while the box below edits the entry the list
                 ' selection maps to.
-                Plot.Legend.SLab(0).SymbolSize = GetSpinBoxNC8().Value
+                Plot.Legend.SLab(0).SymbolSize = SpinBoxNC8.Value
             Case GetSpinBoxNC7().Name
                 ' _sLabIndexes is read at list position + 1 to find the SLab entry, so it must be
                 ' refilled whenever the list contents change.
                 Plot.Legend.SLab(_sLabIndexes(GetCheckedListBox2().SelectedIndex + 1)).SymbolSize = GetSpinBoxNC7().Value
-            Case GetSpinBox32().Name
-                Plot.Legend.GLab(0).SymbolSize = GetSpinBox32().Value
+            Case SpinBox32.Name
+                Plot.Legend.GLab(0).SymbolSize = SpinBox32.Value
             Case GetSpinBox23().Name
                 ' GroupOrder turns the displayed position into the GLab index, so reordering
                 ' groups needs no change here.
@@ -87,51 +87,51 @@ Partial Public NotInheritable Class QCPlotFrm
                 Plot.Legend.VLab(_vLabIndexes(GetCheckedListOne().SelectedIndex + 1)).VerticalSpace = GetSpinBoxNC12().Value
             Case GetSpinBoxNC132().Name
                 Plot.Legend.SLab(_sLabIndexes(GetCheckedListBox2().SelectedIndex + 1)).VerticalSpace = GetSpinBoxNC132().Value
-            Case GetSpinBoxNcB4().Name
-                Plot.Legend.TLab(0).Width = GetSpinBoxNcB4().Value
-            Case GetSpinBoxNcB1().Name
-                Plot.Legend.TLab(_labelIndexMap(GetCheckedListBox1().SelectedIndex + 1)).Width = GetSpinBoxNcB1().Value
-            Case GetSpinBoxNcB3().Name
-                Plot.Legend.TLab(0).Length = GetSpinBoxNcB3().Value
-            Case GetSpinBoxNcB2().Name
-                Plot.Legend.TLab(_labelIndexMap(GetCheckedListBox1().SelectedIndex + 1)).Length = GetSpinBoxNcB2().Value
-            Case GetSpinBoxNC5().Name
-                Plot.Legend.VLab(0).Width = GetSpinBoxNC5().Value
+            Case SpinBoxNcB4.Name
+                Plot.Legend.TLab(0).Width = SpinBoxNcB4.Value
+            Case SpinBoxNcB1.Name
+                Plot.Legend.TLab(_labelIndexMap(GetCheckedListBox1().SelectedIndex + 1)).Width = SpinBoxNcB1.Value
+            Case SpinBoxNcB3.Name
+                Plot.Legend.TLab(0).Length = SpinBoxNcB3.Value
+            Case SpinBoxNcB2.Name
+                Plot.Legend.TLab(_labelIndexMap(GetCheckedListBox1().SelectedIndex + 1)).Length = SpinBoxNcB2.Value
+            Case SpinBoxNC5.Name
+                Plot.Legend.VLab(0).Width = SpinBoxNC5.Value
             Case GetSpinBoxNC3().Name
                 Plot.Legend.VLab(_vLabIndexes(GetCheckedListOne().SelectedIndex + 1)).Width = GetSpinBoxNC3().Value
-            Case GetSpinBoxNC72().Name
-                Plot.Legend.VLab(0).Length = GetSpinBoxNC72().Value
+            Case SpinBoxNC72.Name
+                Plot.Legend.VLab(0).Length = SpinBoxNC72.Value
             Case GetSpinBoxNC16().Name
                 Plot.Legend.VLab(_vLabIndexes(GetCheckedListOne().SelectedIndex + 1)).Length = GetSpinBoxNC16().Value
-            Case GetSpinBox5().Name
+            Case SpinBox5.Name
                 ' Margin slots are set here in the order 2, 3, 0, 1, so each box stays tied to its
                 ' own slot index.
-                Plot.PD.Margin(2) = GetSpinBox5().Value
-            Case GetSpinBox4().Name
-                Plot.PD.Margin(3) = GetSpinBox4().Value
-            Case GetSpinBox33().Name
-                Plot.PD.Margin(0) = GetSpinBox33().Value
-            Case GetSpinBox22().Name
-                Plot.PD.Margin(1) = GetSpinBox22().Value
-            Case GetSpinBoxSlot25().Name 'Plot area
-                Plot.PD.BackgroundTransparency = GetSpinBoxSlot25().Value
-            Case GetSpinBoxSlot24().Name 'Chart area
-                Plot.PD.InteriorTransparency = GetSpinBoxSlot24().Value
-            Case GetSpinBoxSlot33().Name 'legend
-                Plot.Legend.Transparency = GetSpinBoxSlot33().Value
+                Plot.PD.Margin(2) = SpinBox5.Value
+            Case SpinBox4.Name
+                Plot.PD.Margin(3) = SpinBox4.Value
+            Case SpinBox33.Name
+                Plot.PD.Margin(0) = SpinBox33.Value
+            Case SpinBox22.Name
+                Plot.PD.Margin(1) = SpinBox22.Value
+            Case SpinBoxSlot25.Name 'Plot area
+                Plot.PD.BackgroundTransparency = SpinBoxSlot25.Value
+            Case SpinBoxSlot24.Name 'Chart area
+                Plot.PD.InteriorTransparency = SpinBoxSlot24.Value
+            Case SpinBoxSlot33.Name 'legend
+                Plot.Legend.Transparency = SpinBoxSlot33.Value
 
             ' MinSpinBox and MaxSpinBox are different controls from those returned by
             ' GetMinSpinBox() and GetMaxSpinBox(). Their PlotLines indices are not in order.
             Case MinSpinBox.Name
                 Plot.PlotLines(1).PlotLineShade.Group(0).Transparency = MinSpinBox.Value
-            Case GetSpinBox12().Name
-                Plot.PlotLines(2).PlotLineShade.Group(0).Transparency = GetSpinBox12().Value
+            Case SpinBox12.Name
+                Plot.PlotLines(2).PlotLineShade.Group(0).Transparency = SpinBox12.Value
             Case PrecisionSpinBox.Name
                 Plot.PlotLines(4).PlotLineShade.Group(0).Transparency = PrecisionSpinBox.Value
             Case OffsetSpinBox.Name
                 Plot.PlotLines(5).PlotLineShade.Group(0).Transparency = OffsetSpinBox.Value
-            Case GetSpinBox13().Name
-                Plot.PlotLines(9).PlotLineShade.Group(0).Transparency = GetSpinBox13().Value
+            Case SpinBox13.Name
+                Plot.PlotLines(9).PlotLineShade.Group(0).Transparency = SpinBox13.Value
             Case HeightSpinBox.Name
                 Plot.PlotLines(3).PlotLineShade.Group(0).Transparency = HeightSpinBox.Value
             Case WidthSpinBox.Name

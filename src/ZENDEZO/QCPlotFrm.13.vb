@@ -109,14 +109,14 @@ Partial Public Class QCPlotFrm
 		
 		If (_initialized) Then
 			' Panel34 is enabled only while Custom is 1.
-			If (GetRadioButton22().Checked = True) Then
+			If (RadioButton22.Checked = True) Then
 				Plot.Ex.Custom = 0
 				_isInitialized = True
-				GetPanel34().Enabled = False
+				Panel34.Enabled = False
 			Else
 				Plot.Ex.Custom = 1
 				_isInitialized = True
-				GetPanel34().Enabled = True
+				Panel34.Enabled = True
 			End If
 			'Repaint the chart
 			RunPlotWorker()
@@ -132,39 +132,39 @@ Partial Public Class QCPlotFrm
 			Select Case CType(sender, System.Windows.Forms.ComboBox).Name
 				Case GetComboBox13().Name
 					Plot.DataLabelPosition = GetComboBox13().SelectedIndex
-				Case GetComboBox3().Name
-					Plot.DataPointLabelPosition = GetComboBox3().SelectedIndex
-				Case GetComboBox23().Name
-					Plot.LineValLabs.RefType = GetComboBox23().SelectedIndex
-				Case GetComboBoxNc5Alt().Name
-					Plot.Legend.VLabColorSource = GetComboBoxNc5Alt().SelectedIndex
-				Case GetComboBoxNC12().Name
-					Plot.Legend.VLabWidthSource = GetComboBoxNC12().SelectedIndex
+				Case ComboBox3.Name
+					Plot.DataPointLabelPosition = ComboBox3.SelectedIndex
+				Case ComboBox23.Name
+					Plot.LineValLabs.RefType = ComboBox23.SelectedIndex
+				Case ComboBoxNc5Alt.Name
+					Plot.Legend.VLabColorSource = ComboBoxNc5Alt.SelectedIndex
+				Case ComboBoxNC12.Name
+					Plot.Legend.VLabWidthSource = ComboBoxNC12.SelectedIndex
 					' The width panel applies only when the width source is non-zero.
 					If Plot.Legend.VLabWidthSource = 0 Then
-						GetPanelNC7().Enabled = False
+						PanelNC7.Enabled = False
 					Else
-						GetPanelNC7().Enabled = True
+						PanelNC7.Enabled = True
 					End If
-				Case GetComboBoxNc6Alt().Name
-					Plot.Legend.SLabColorSource = GetComboBoxNc6Alt().SelectedIndex
-				Case GetComboBoxNC6().Name
-					Plot.Legend.EntryDirection = GetComboBoxNC6().SelectedIndex
-				Case GetComboBoxNC5().Name
-					Plot.Legend.NumColumns = GetComboBoxNC5().SelectedIndex
-				Case GetComboBoxNc3Alt().Name
-					Plot.Legend.TLabColorSource = GetComboBoxNc3Alt().SelectedIndex
-				Case GetComboBoxNc2Alt().Name
-					Plot.Legend.TLabWidthSource = GetComboBoxNc2Alt().SelectedIndex
+				Case ComboBoxNc6Alt.Name
+					Plot.Legend.SLabColorSource = ComboBoxNc6Alt.SelectedIndex
+				Case ComboBoxNC6.Name
+					Plot.Legend.EntryDirection = ComboBoxNC6.SelectedIndex
+				Case ComboBoxNC5.Name
+					Plot.Legend.NumColumns = ComboBoxNC5.SelectedIndex
+				Case ComboBoxNc3Alt.Name
+					Plot.Legend.TLabColorSource = ComboBoxNc3Alt.SelectedIndex
+				Case ComboBoxNc2Alt.Name
+					Plot.Legend.TLabWidthSource = ComboBoxNc2Alt.SelectedIndex
 					If Plot.Legend.TLabWidthSource = 0 Then
-						GetPanelNc7Alt().Enabled = False
+						PanelNc7Alt.Enabled = False
 					Else
-						GetPanelNc7Alt().Enabled = True
+						PanelNc7Alt.Enabled = True
 					End If
-				Case GetComboBoxNc1Alt().Name
-					Plot.Legend.GLabColorSource = GetComboBoxNc1Alt().SelectedIndex
-				Case GetComboBoxNC2().Name
-					Plot.Legend.GLabSymDisplayType = GetComboBoxNC2().SelectedIndex
+				Case ComboBoxNc1Alt.Name
+					Plot.Legend.GLabColorSource = ComboBoxNc1Alt.SelectedIndex
+				Case ComboBoxNC2.Name
+					Plot.Legend.GLabSymDisplayType = ComboBoxNC2.SelectedIndex
 					' The symbol size panel is usable only in Auto mode (0).
 					Select Case Plot.Legend.GLabSymDisplayType
 						Case 0        'If Auto set
@@ -175,14 +175,14 @@ Partial Public Class QCPlotFrm
 							GetPanel122().Enabled = False
 					End Select
 					
-				Case get_ChartTypeComboBox().Name
-					Plot.Legend.GLabUseActualSymSize = get_ChartTypeComboBox().SelectedIndex
-				Case GetComboBoxNC4().Name
-					Plot.Legend.SLabUseActualSymSize = GetComboBoxNC4().SelectedIndex
-				Case GetComboBoxNC3().Name
-					Plot.Legend.SLabDisplayAsSquares = GetComboBoxNC3().SelectedIndex
-				Case GetComboBoxNC1().Name
-					Plot.Legend.VertSpacingType = GetComboBoxNC1().SelectedIndex
+				Case ChartTypeComboBox.Name
+					Plot.Legend.GLabUseActualSymSize = ChartTypeComboBox.SelectedIndex
+				Case ComboBoxNC4.Name
+					Plot.Legend.SLabUseActualSymSize = ComboBoxNC4.SelectedIndex
+				Case ComboBoxNC3.Name
+					Plot.Legend.SLabDisplayAsSquares = ComboBoxNC3.SelectedIndex
+				Case ComboBoxNC1.Name
+					Plot.Legend.VertSpacingType = ComboBoxNC1.SelectedIndex
 					
 			End Select
 			'Repaint the chart

@@ -36,39 +36,39 @@ Partial Public NotInheritable Class QCPlotFrm
             'at this point, the show check box of the current legend group has been adjusted accordingly. either on or off
             'the following code ajusts the check boxes under the show button based on what is in the legend group structure
             If .CustomFont = 0 Then
-                GetCheckBoxNc2().Checked = False
+                CheckBoxNC2.Checked = False
             Else
-                GetCheckBoxNc2().Checked = True
+                CheckBoxNC2.Checked = True
             End If
             If .CustomLabel = 0 Then
-                GetCheckBoxNc1().Checked = False
+                CheckBoxNC1.Checked = False
             Else
-                GetCheckBoxNc1().Checked = True
+                CheckBoxNC1.Checked = True
             End If
             If .CustomLayout = 0 Then
-                GetCheckBoxNc3().Checked = False
+                CheckBoxNC3.Checked = False
             Else
-                GetCheckBoxNc3().Checked = True
+                CheckBoxNC3.Checked = True
             End If
             If .CustomTitle = 0 Then
-                GetCheckBox12().Checked = False
+                CheckBox12.Checked = False
             Else
-                GetCheckBox12().Checked = True
+                CheckBox12.Checked = True
             End If
             If .CustomSize = 0 Then
-                GetCheckBox15().Checked = False
+                CheckBox15.Checked = False
             Else
-                GetCheckBox15().Checked = True
+                CheckBox15.Checked = True
             End If
             If .NewColumn = 0 Then
-                GetCheckBoxNC4().Checked = False
+                CheckBoxNC4.Checked = False
             Else
-                GetCheckBoxNC4().Checked = True
+                CheckBoxNC4.Checked = True
             End If
             If .ShowVertSpace = 0 Then
-                GetCheckBoxNC8().Checked = False
+                CheckBoxNC8.Checked = False
             Else
-                GetCheckBoxNC8().Checked = True
+                CheckBoxNC8.Checked = True
             End If
 
             GetTextBox10().Text = .TxT.Text
@@ -107,11 +107,11 @@ Partial Public NotInheritable Class QCPlotFrm
             GetTextBox22().Text = .X2
             GetTextBox3().Text = .Y1
             GetTextBox1().Text = .Y2
-            LineButton = GetSplitButton15()
+            LineButton = SplitButton15
             ' The preview of .Line is drawn onto the button, which is then stored back through
             ' SetSplitButton15.
             PlotRenderer3.DrawLinePreview(0, LineButton, .Line)
-            SetSplitButton15(LineButton)
+            SplitButton15 = LineButton
         End With
     End Sub
 
@@ -154,18 +154,18 @@ Partial Public NotInheritable Class QCPlotFrm
 
         ' J(0) stays unused. Slots 1 to 9 line up with the TLab index chosen through
         ' _labelIndexMap.
-        J(1) = get_LegendCheckBox().Text + ")"
-        J(2) = GetCheckBox8().Text + ")"
-        J(3) = GetCheckBox10().Text + ")"
+        J(1) = LegendCheckBox.Text + ")"
+        J(2) = CheckBox8.Text + ")"
+        J(3) = CheckBox10.Text + ")"
         ' Strings.Left drops the last character of the caption, so a caption of "Range:" gives
         ' "Range:(Range)". Each caption used this way needs at least one character, because
         ' Strings.Left rejects a negative length.
         J(4) = GetCheckBox14().Text + "(" + Strings.Left(GetCheckBox14().Text, GetCheckBox14().Text.Length - 1) + ")"
         J(5) = GetCheckBox122().Text + "(" + Strings.Left(GetCheckBox122().Text, GetCheckBox122().Text.Length - 1) + ")"
         ' Same pattern with a "_1" suffix: "Value:" gives "Value:(Value_1)".
-        J(9) = GetCheckBox2().Text + "(" + Strings.Left(GetCheckBox2().Text, GetCheckBox2().Text.Length - 1) + "_1)"
-        J(6) = GetCheckBox6().Text + "{contrast}"
-        J(7) = GetCheckBox4().Text + "{mean}"
+        J(9) = CheckBox2.Text + "(" + Strings.Left(CheckBox2.Text, CheckBox2.Text.Length - 1) + "_1)"
+        J(6) = CheckBox6.Text + "{contrast}"
+        J(7) = CheckBox4.Text + "{mean}"
         ' Only the ScaleKindThree data type gets the caption-based default for slot 8. Other types
         ' get "Individual".
         If Plot.DataType = ChartPresets.DataKind.ScaleKindThree Then
@@ -183,7 +183,7 @@ Partial Public NotInheritable Class QCPlotFrm
         If X > 0 Then
             Dim TitleBox As ComboBox = GetComboBoxNc4()
             ChartHelpers.FillComboFromDelimited(TitleBox, J(X))
-            SetComboBoxNc4(TitleBox)
+            ComboBoxNC4 = TitleBox
             With Plot.Legend.TLab(X)
                 If B = False Then
                     .Show = 0
@@ -193,45 +193,45 @@ Partial Public NotInheritable Class QCPlotFrm
                     GetPanelNc10().Enabled = True
                 End If
                 If .CustomFont = 0 Then
-                    GetCheckBoxNc5().Checked = False
+                    CheckBoxNC5.Checked = False
                 Else
-                    GetCheckBoxNc5().Checked = True
+                    CheckBoxNC5.Checked = True
                 End If
                 If .CustomLayout = 0 Then
-                    GetCheckBoxNc4().Checked = False
+                    CheckBoxNC4.Checked = False
                 Else
-                    GetCheckBoxNc4().Checked = True
+                    CheckBoxNC4.Checked = True
                 End If
                 If .CustomTitle = 0 Then
-                    GetCheckBox26().Checked = False
+                    CheckBox26.Checked = False
                 Else
-                    GetCheckBox26().Checked = True
+                    CheckBox26.Checked = True
                 End If
                 If .CustomWidth = 0 Then
-                    GetCheckBoxNc7().Checked = False
+                    CheckBoxNC7.Checked = False
                 Else
-                    GetCheckBoxNc7().Checked = True
+                    CheckBoxNC7.Checked = True
                 End If
                 If .CustomLength = 0 Then
-                    GetCheckBoxNc6().Checked = False
+                    CheckBoxNC6.Checked = False
                 Else
-                    GetCheckBoxNc6().Checked = True
+                    CheckBoxNC6.Checked = True
                 End If
                 If .NewColumn = 0 Then
-                    GetCheckBoxNC7().Checked = False
+                    CheckBoxNC7.Checked = False
                 Else
-                    GetCheckBoxNC7().Checked = True
+                    CheckBoxNC7.Checked = True
                 End If
                 If .ShowVertSpace = 0 Then
-                    GetCheckBoxNC9().Checked = False
+                    CheckBoxNC9.Checked = False
                 Else
-                    GetCheckBoxNC9().Checked = True
+                    CheckBoxNC9.Checked = True
                 End If
                 GetTextBox2().Text = .Title.Text
                 ' Set after the combo is filled, so the stored text is what the box shows.
                 GetComboBoxNc4().Text = .TxT.Text
-                GetSpinBoxNc1().Value = .Width
-                GetSpinBoxNc2().Value = .Length
+                SpinBoxNC1.Value = .Width
+                SpinBoxNC2.Value = .Length
                 GetSpinBoxNC11().Value = .VerticalSpace
                 RunPlotWorker()
             End With
@@ -264,39 +264,39 @@ Partial Public NotInheritable Class QCPlotFrm
 
             'this block of code adjusts the legend legend groups to show what is turned on based on the structure
             If .CustomFont = 0 Then
-                GetCheckBoxNC72().Checked = False
+                CheckBoxNC72.Checked = False
             Else
-                GetCheckBoxNC72().Checked = True
+                CheckBoxNC72.Checked = True
             End If
             If .CustomLayout = 0 Then
-                GetCheckBoxNC5().Checked = False
+                CheckBoxNC5.Checked = False
             Else
-                GetCheckBoxNC5().Checked = True
+                CheckBoxNC5.Checked = True
             End If
             If .CustomTitle = 0 Then
-                GetCheckBox32().Checked = False
+                CheckBox32.Checked = False
             Else
-                GetCheckBox32().Checked = True
+                CheckBox32.Checked = True
             End If
             If .CustomWidth = 0 Then
-                GetCheckBoxNC3().Checked = False
+                CheckBoxNC3.Checked = False
             Else
-                GetCheckBoxNC3().Checked = True
+                CheckBoxNC3.Checked = True
             End If
             If .CustomLength = 0 Then
-                GetCheckBoxNC12().Checked = False
+                CheckBoxNC12.Checked = False
             Else
-                GetCheckBoxNC12().Checked = True
+                CheckBoxNC12.Checked = True
             End If
             If .NewColumn = 0 Then
-                GetCheckBoxNC1().Checked = False
+                CheckBoxNC1.Checked = False
             Else
-                GetCheckBoxNC1().Checked = True
+                CheckBoxNC1.Checked = True
             End If
             If .ShowVertSpace = 0 Then
-                GetCheckBoxNC10().Checked = False
+                CheckBoxNC10.Checked = False
             Else
-                GetCheckBoxNC10().Checked = True
+                CheckBoxNC10.Checked = True
             End If
 
             GetTextBoxNC1().Text = .TxT.Text
@@ -335,24 +335,24 @@ Partial Public NotInheritable Class QCPlotFrm
 
             'this block of code adjusts the legend legend groups to show what is turned on based on the structure
             If .CustomFont = 0 Then
-                GetCheckBoxNC112().Checked = False
+                CheckBoxNC112.Checked = False
             Else
-                GetCheckBoxNC112().Checked = True
+                CheckBoxNC112.Checked = True
             End If
             If .CustomLayout = 0 Then
-                GetCheckBoxNC92().Checked = False
+                CheckBoxNC92.Checked = False
             Else
-                GetCheckBoxNC92().Checked = True
+                CheckBoxNC92.Checked = True
             End If
             If .CustomTitle = 0 Then
-                GetCheckBox43().Checked = False
+                CheckBox43.Checked = False
             Else
-                GetCheckBox43().Checked = True
+                CheckBox43.Checked = True
             End If
             If .CustomSize = 0 Then
-                GetCheckBoxNC32().Checked = False
+                CheckBoxNC32.Checked = False
             Else
-                GetCheckBoxNC32().Checked = True
+                CheckBoxNC32.Checked = True
             End If
 
             GetTextBoxNC3().Text = .TxT.Text
@@ -366,14 +366,14 @@ Partial Public NotInheritable Class QCPlotFrm
                 GetSpinBoxNC7().Value = .SymbolSize
             End If
             If .NewColumn = 0 Then
-                GetCheckBoxNC2().Checked = False
+                CheckBoxNC2.Checked = False
             Else
-                GetCheckBoxNC2().Checked = True
+                CheckBoxNC2.Checked = True
             End If
             If .ShowVertSpace = 0 Then
-                GetCheckBoxNC11().Checked = False
+                CheckBoxNC11.Checked = False
             Else
-                GetCheckBoxNC11().Checked = True
+                CheckBoxNC11.Checked = True
             End If
             GetSpinBoxNC132().Value = .VerticalSpace
             ' In preview mode the selection is not applied.
@@ -400,7 +400,7 @@ Partial Public NotInheritable Class QCPlotFrm
             GetTextBox9().Text = .LocationX
             GetTextBox8().Text = .LocationY
             ' The symbol of the matching group is drawn into the button's Image.
-            PlotFormFactory.DrawSymbolImage(3, Plot.ExtraSymbols.Group(x), GetSplitButton22().Image)
+            PlotFormFactory.DrawSymbolImage(3, Plot.ExtraSymbols.Group(x), SplitButton22.Image)
         End With
     End Sub
 
@@ -415,9 +415,9 @@ Partial Public NotInheritable Class QCPlotFrm
         PlotOut = CType(CType(e.Argument(0), ChartPresets.QCPlotType).Clone(), ChartPresets.QCPlotType)
         PlotIn = CType(CType(e.Argument(1), ChartPresets.QCPlotInType).Clone(), ChartPresets.QCPlotInType)
 
-        Worker = GetBackgroundWorker()
+        Worker = BackgroundWorker
         Call ChartPresets.RenderChart(PlotIn, PlotOut, Worker, PlotInput.SingleValFlag)
-        SetBackgroundWorker(Worker)
+        BackgroundWorker = Worker
     End Sub
 
     ''' <summary>
@@ -428,9 +428,9 @@ Partial Public NotInheritable Class QCPlotFrm
         If Not e.Cancelled Then
             If _initialized Then
                 If Not WindowState = FormWindowState.Minimized Then
-                    Dim Pic As PictureBox = GetPictureBox()
+                    Dim Pic As PictureBox = PictureBox
                     Call ChartHelpers.LoadImageFile(PlotInput.SPL.MetaFileName, Pic)
-                    SetPictureBox(Pic)
+                    PictureBox = Pic
                 End If
             End If
             ' Counts finished, non-cancelled runs only.

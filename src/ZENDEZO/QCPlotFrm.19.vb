@@ -17,15 +17,15 @@ Namespace ZENDEZO
 			SeventhOrangeButton.Visible = False
 			AxisCheckBox.Visible = False
 			ThemeSplitButton.Visible = False
-			GetPanel18().Visible = False
-			GetPanel23().Visible = False
-			GetPanel82().Visible = False
-			GetPanel73().Visible = False
-			GetPanel9().Visible = False
-			GetPanel6().Visible = False
-			GetPanel53().Visible = False
-			GetPanel43().Visible = False
-			GetPanel35().Visible = False
+			Panel18.Visible = False
+			Panel23.Visible = False
+			Panel82.Visible = False
+			Panel73.Visible = False
+			Panel9.Visible = False
+			Panel6.Visible = False
+			Panel53.Visible = False
+			Panel43.Visible = False
+			Panel35.Visible = False
 
 			Dim intLineNum As Integer
 
@@ -39,31 +39,31 @@ Namespace ZENDEZO
 						ThemeSplitButton.Visible = True
 
 					Case ChartPresets.PlotLineIndex.PointSymbolOne
-						GetPanel18().Visible = True
+						Panel18.Visible = True
 
 					Case ChartPresets.PlotLineIndex.PointSymbolTwo
-						GetPanel23().Visible = True
+						Panel23.Visible = True
 
 					Case ChartPresets.PlotLineIndex.PointSymbolFour
-						GetPanel82().Visible = True
+						Panel82.Visible = True
 
 					Case ChartPresets.PlotLineIndex.PointSymbolFive
-						GetPanel73().Visible = True
+						Panel73.Visible = True
 
 					Case ChartPresets.PlotLineIndex.PointSymbolNine
-						GetPanel9().Visible = True
+						Panel9.Visible = True
 
 					Case ChartPresets.PlotLineIndex.PointSymbolThree
-						GetPanel6().Visible = True
+						Panel6.Visible = True
 
 					Case ChartPresets.PlotLineIndex.PointSymbolSix
-						GetPanel53().Visible = True
+						Panel53.Visible = True
 
 					Case ChartPresets.PlotLineIndex.PointSymbolSeven
-						GetPanel43().Visible = True
+						Panel43.Visible = True
 
 					Case ChartPresets.PlotLineIndex.PointSymbolEight
-						GetPanel35().Visible = True
+						Panel35.Visible = True
 
 				End Select
 			Next
@@ -120,12 +120,12 @@ Namespace ZENDEZO
 					' 17 + 6 = 40 pixels. It is subtracted from the current Top, so each further
 					' run moves these controls up again.
 					Dim shift As Integer = GetCheckBox162().Height + GetCheckBox17().Height + ImageFactory.Get(15)
-					GetButton24().Top -= shift
-					GetButton14().Top -= shift
+					Button24.Top -= shift
+					Button14.Top -= shift
 					GetComboBox13().Top -= shift
-					GetLabel19().Top -= shift
-					GetCheckBox62().Top -= shift
-					GetPanel15().Top -= shift
+					Label19.Top -= shift
+					CheckBox62.Top -= shift
+					Panel15.Top -= shift
 
 					LabelCheckBox.Tag = 1110
 					GetCheckBox14().Text = StringTable.ReadString(327333)
@@ -195,10 +195,10 @@ Namespace ZENDEZO
 					' Same shift as RunRuleThree, but only four controls move here. GetCheckBox62
 					' and GetPanel15 keep their place.
 					Dim shift As Integer = GetCheckBox162().Height + GetCheckBox17().Height + ImageFactory.Get(15)
-					GetButton24().Top -= shift
-					GetButton14().Top -= shift
+					Button24.Top -= shift
+					Button14.Top -= shift
 					GetComboBox13().Top -= shift
-					GetLabel19().Top -= shift
+					Label19.Top -= shift
 
 					LegendCheckBox.Text = StringTable.ReadString(31995)
 					LegendCheckBox.Tag = 1129

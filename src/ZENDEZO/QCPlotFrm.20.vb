@@ -69,27 +69,27 @@ Partial Public NotInheritable Class QCPlotFrm
 
         ' Update
         If _hasMajorXTicks = 0 Then         'Disable the addition of an additional X-Ref, Grid Line or Tick
-            GetButton92().Enabled = False
+            Button92.Enabled = False
         Else
-            GetButton92().Enabled = True
+            Button92.Enabled = True
         End If
 
         If _columnWidth = 0 Then         'Disable the addition of an additional Y-Ref, Grid Line or Tick
-            GetButton103().Enabled = False
+            Button103.Enabled = False
         Else
-            GetButton103().Enabled = True
+            Button103.Enabled = True
         End If
 
         If _hasMinorXTicks = 0 Then         'Disable the addition of an additional X-Ref, Grid Line or Tick
-            GetButton12().Enabled = False
+            Button12.Enabled = False
         Else
-            GetButton12().Enabled = True
+            Button12.Enabled = True
         End If
 
         If _hasMinorYTicks = 0 Then         'Disable the addition of an additional Y-Ref, Grid Line or Tick
-            GetButton25().Enabled = False
+            Button25.Enabled = False
         Else
-            GetButton25().Enabled = True
+            Button25.Enabled = True
         End If
 
     End Sub

@@ -139,32 +139,32 @@ Partial Public NotInheritable Class QCPlotFrm
             Case 0
                 ' Scale is the combo index plus one, so index 0 gives scale 1 and index 1 gives
                 ' scale 2. Ind 0 sets axes 2 and 3, and Ind 1 sets axes 0 and 1.
-                Plot.Axis(3).Scale = GetComboBox15().SelectedIndex + 1
-                Plot.Axis(2).Scale = GetComboBox15().SelectedIndex + 1
+                Plot.Axis(3).Scale = ComboBox15.SelectedIndex + 1
+                Plot.Axis(2).Scale = ComboBox15.SelectedIndex + 1
                 ' Any other scale, such as 0 with no selection, leaves the panel and buttons as
                 ' they were.
                 Select Case Plot.Axis(2).Scale
                     Case 1
-                        GetPanel33().Enabled = False
-                        get_CancelButton().Enabled = True
-                        get_OkButton().Enabled = True
+                        Panel33.Enabled = False
+                        CancelButton.Enabled = True
+                        OkButton.Enabled = True
                     Case 2
-                        GetPanel33().Enabled = True
-                        get_CancelButton().Enabled = False
-                        get_OkButton().Enabled = False
+                        Panel33.Enabled = True
+                        CancelButton.Enabled = False
+                        OkButton.Enabled = False
                 End Select
             Case 1
-                Plot.Axis(0).Scale = GetComboBox4().SelectedIndex + 1
-                Plot.Axis(1).Scale = GetComboBox4().SelectedIndex + 1
+                Plot.Axis(0).Scale = ComboBox4.SelectedIndex + 1
+                Plot.Axis(1).Scale = ComboBox4.SelectedIndex + 1
                 Select Case Plot.Axis(1).Scale
                     Case 1
-                        GetPanel64().Enabled = False
-                        get_ResetButton().Enabled = True
-                        get_ApplyButton().Enabled = True
+                        Panel64.Enabled = False
+                        ResetButton.Enabled = True
+                        ApplyButton.Enabled = True
                     Case 2
-                        GetPanel64().Enabled = True
-                        get_ResetButton().Enabled = False
-                        get_ApplyButton().Enabled = False
+                        Panel64.Enabled = True
+                        ResetButton.Enabled = False
+                        ApplyButton.Enabled = False
                 End Select
         End Select
         ' Runs for every Ind, including values that change no axis.
@@ -251,15 +251,15 @@ Partial Public NotInheritable Class QCPlotFrm
         GetCheckedListBox1().Items.Clear()
         Dim QSLine As Integer = 0 : GetPanelNc10().Enabled = False
         Dim NEnR(9) As String
-        NEnR(1) = get_LegendCheckBox().Text
-        NEnR(2) = GetCheckBox8().Text
+        NEnR(1) = LegendCheckBox.Text
+        NEnR(2) = CheckBox8.Text
         NEnR(4) = GetCheckBox14().Text
         NEnR(5) = GetCheckBox122().Text
-        NEnR(3) = GetCheckBox10().Text
-        NEnR(6) = GetCheckBox6().Text
-        NEnR(7) = GetCheckBox4().Text
+        NEnR(3) = CheckBox10.Text
+        NEnR(6) = CheckBox6.Text
+        NEnR(7) = CheckBox4.Text
         NEnR(8) = GetCheckBox29().Text
-        NEnR(9) = GetCheckBox2().Text
+        NEnR(9) = CheckBox2.Text
         For Ind As PlotLineIndex = CType(1, PlotLineIndex) To CType(Plot.MaxDataIndex, PlotLineIndex)
             ' And does not short-circuit, so PlotLines(Ind) is read and ActiveLines searched for
             ' every index from 1 to MaxDataIndex.
@@ -332,7 +332,7 @@ Partial Public NotInheritable Class QCPlotFrm
                 End If
             End If
             _dataPointCount = 0
-            GetPlotWorker().RunWorkerAsync(New Object() {Plot, PlotInput})
+            PlotWorker.RunWorkerAsync(New Object() {Plot, PlotInput})
         Else
             _dataPointCount = 1
         End If

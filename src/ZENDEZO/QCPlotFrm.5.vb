@@ -16,7 +16,6 @@ Partial Public NotInheritable Class QCPlotFrm
 
 	Friend WithEvents _listBoxGroupLegend As System.Windows.Forms.CheckedListBox
 
-	Friend WithEvents _label177 As RenlevoControls.LabelNC
 
 	Friend WithEvents _listExtraLines As System.Windows.Forms.CheckedListBox
 
@@ -24,7 +23,6 @@ Partial Public NotInheritable Class QCPlotFrm
 
 	Friend WithEvents _listBoxComment As System.Windows.Forms.CheckedListBox
 
-	Friend WithEvents _panelNc103 As RenlevoControls.PanelNC
 
 	''' <summary>
 	''' The Group, Trend, Value and RefSym legend titles each use the same four controls: a check
@@ -38,7 +36,6 @@ Partial Public NotInheritable Class QCPlotFrm
 
 	Friend WithEvents _btnLegendTitleFontGroup As RenlevoControls.ButtonNC
 
-	Friend WithEvents _panelNc114 As RenlevoControls.PanelNC
 
 	Friend WithEvents _btnLegendTitleLayoutTrend As RenlevoControls.ButtonNC
 
@@ -48,7 +45,6 @@ Partial Public NotInheritable Class QCPlotFrm
 
 	Friend WithEvents _checkLegendTitleTrend As RenlevoControls.CheckBoxNC
 
-	Friend WithEvents _panelNc118 As RenlevoControls.PanelNC
 
 	Friend WithEvents _btnLegendTitleLayoutValue As RenlevoControls.ButtonNC
 
@@ -58,7 +54,6 @@ Partial Public NotInheritable Class QCPlotFrm
 
 	Friend WithEvents _checkLegendTitleValue As RenlevoControls.CheckBoxNC
 
-	Friend WithEvents _panelNc130 As RenlevoControls.PanelNC
 
 	Friend WithEvents _btnLegendTitleLayoutRefSym As RenlevoControls.ButtonNC
 
@@ -68,51 +63,31 @@ Partial Public NotInheritable Class QCPlotFrm
 
 	Friend WithEvents _checkLegendTitleRefSym As RenlevoControls.CheckBoxNC
 
-	Friend WithEvents _panelNc159 As RenlevoControls.PanelNC
 
-	Friend WithEvents _headingUnderline8 As RenlevoControls.HeadingUnderline
 
-	Friend WithEvents _labelNc4 As RenlevoControls.LabelNC
 
-	Friend WithEvents _labelNc5 As RenlevoControls.LabelNC
 
-	Friend WithEvents _labelNc7 As RenlevoControls.LabelNC
 
-	Friend WithEvents _labelNc8 As RenlevoControls.LabelNC
 
-	Friend WithEvents _labelNc12 As RenlevoControls.LabelNC
 
-	Friend WithEvents _labelNc26 As RenlevoControls.LabelNC
 
-	Friend WithEvents _labelNc42 As RenlevoControls.LabelNC
 
-	Friend WithEvents _labelNc45 As RenlevoControls.LabelNC
 
-	Friend WithEvents _labelNc56 As RenlevoControls.LabelNC
 
-	Friend WithEvents _tabControlNc2 As RenlevoControls.TabControlNC
 
 	Friend WithEvents _tabPageAlt1 As System.Windows.Forms.TabPage
 
-	Friend WithEvents _panelNc45 As RenlevoControls.PanelNC
 
-	Friend WithEvents _headingUnderline21 As RenlevoControls.HeadingUnderline
 
 	Friend WithEvents _tabPageAlt2Two As System.Windows.Forms.TabPage
 
-	Friend WithEvents _label22 As RenlevoControls.LabelNC
 
-	Friend WithEvents _label43 As RenlevoControls.LabelNC
 
-	Friend WithEvents _label42 As RenlevoControls.LabelNC
 
-	Friend WithEvents _label24 As RenlevoControls.LabelNC
 
-	Friend WithEvents _label23 As RenlevoControls.LabelNC
 
 	Friend WithEvents _tabPageAlt7Two As System.Windows.Forms.TabPage
 
-	Friend WithEvents _label104 As RenlevoControls.LabelNC
 
 	''' <summary>
 	''' Major tick counts and axis extents each have separate X and Y buttons.

@@ -9,7 +9,7 @@ Partial Public NotInheritable Class QCPlotFrm
         _isLoading = 1
         PlotInput.SPL.Formtype = LineVariant
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
-        GetButton47().Visible = GlobalSettings.Edition.LicenseMode = Licensing.myLicense.Test
+        Button47.Visible = GlobalSettings.Edition.LicenseMode = Licensing.myLicense.Test
         NoUIChkBx.Checked = GlobalSettings.ShowLegend
         Dim bytes As Boolean = GlobalSettings.ShowLegend
         ChartHelpers.ApplyPictureDisplayMode(bytes, CovarianceBoxPB, 0)
@@ -51,7 +51,7 @@ Partial Public NotInheritable Class QCPlotFrm
                     PlotInput.InString = Plot.Serialize()
                 End If
                 Plot.ParseSettings(PlotInput.InString)
-                GetOrangeButton50().Visible = False
+                OrangeButton50.Visible = False
                 LegendLine.Visible = False
                 StartWaitLbl.Text = StringTable.ReadString(47361)
         End Select
@@ -76,8 +76,8 @@ Partial Public NotInheritable Class QCPlotFrm
             SplitContainer1.Panel1MinSize = GlobalSettings.DefaultUpdateCheckDays
             SplitContainer1.Panel2MinSize = 0
             If GlobalSettings.DpiOptions.IsScaled Then
-                GetRectangleShape1().Location = New Point(ImageFactory.ScaleX(GetRectangleShape1().Left), ImageFactory.ScaleY(GetRectangleShape1().Top) + 1)
-                GetRectangleShape1().Size = New System.Drawing.Size(ImageFactory.ScaleX(GetRectangleShape1().Width), ImageFactory.ScaleY(GetRectangleShape1().Height))
+                rectangleShape1.Location = New Point(ImageFactory.ScaleX(rectangleShape1.Left), ImageFactory.ScaleY(rectangleShape1.Top) + 1)
+                rectangleShape1.Size = New System.Drawing.Size(ImageFactory.ScaleX(rectangleShape1.Width), ImageFactory.ScaleY(rectangleShape1.Height))
                 ImageFactory.SetControlHeight(Me, GetComboBox17().Height + 2)
             End If
         End If

@@ -2,44 +2,26 @@ Namespace ZENDEZO
 Partial Class QCPlotFrm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents _panelNc136 As RenlevoControls.PanelNC
-    Friend WithEvents _headingUnderline67 As RenlevoControls.HeadingUnderline
     Friend WithEvents _spinLegendMarginBottom As RenlevoControls.SpinBoxNC
-    Friend WithEvents _label229 As RenlevoControls.LabelNC
     Friend WithEvents _spinLegMargInBetweenColumns As RenlevoControls.SpinBoxNC
     Friend WithEvents _spinLegMargInBottom As RenlevoControls.SpinBoxNC
     Friend WithEvents _spinLegMargInTop As RenlevoControls.SpinBoxNC
     Friend WithEvents _spinLegMargInRight As RenlevoControls.SpinBoxNC
     Friend WithEvents _spinLegMargInLeft As RenlevoControls.SpinBoxNC
     Friend WithEvents _dropDownLegendVertSpacingGrp As RenlevoControls.ComboBoxNC
-    Friend WithEvents _labelNc64 As RenlevoControls.LabelNC
     Friend WithEvents _dropDownLegendDispLineGrp As RenlevoControls.ComboBoxNC
-    Friend WithEvents _labelNc65 As RenlevoControls.LabelNC
     Friend WithEvents _checkLegendNewColValue As RenlevoControls.CheckBoxNC
     Friend WithEvents _checkLegendNewColRefSym As RenlevoControls.CheckBoxNC
-    Friend WithEvents _panelNc135 As RenlevoControls.PanelNC
-    Friend WithEvents _panelNc140 As RenlevoControls.PanelNC
-    Friend WithEvents _spinBoxNc7 As RenlevoControls.SpinBoxNC
-    Friend WithEvents _label222 As RenlevoControls.LabelNC
+    Friend WithEvents SpinBoxNC7 As RenlevoControls.SpinBoxNC
     Friend WithEvents _checkSLabelCustomSize As RenlevoControls.CheckBoxNC
     Friend WithEvents _dropDownLegendDispSymRefSym As RenlevoControls.ComboBoxNC
-    Friend WithEvents _labelNc66 As RenlevoControls.LabelNC
     Friend WithEvents _dropDownLegendUseSizeRefSym As RenlevoControls.ComboBoxNC
-    Friend WithEvents _labelNc67 As RenlevoControls.LabelNC
-    Friend WithEvents _label215 As RenlevoControls.LabelNC
-    Friend WithEvents _label221 As RenlevoControls.LabelNC
     Friend WithEvents _spinSLabelSymbolSize As RenlevoControls.SpinBoxNC
-    Friend WithEvents _label203 As RenlevoControls.LabelNC
     Friend WithEvents _spinLegendMargSymText As RenlevoControls.SpinBoxNC
     Friend WithEvents _dropDownNumLegendColumns As RenlevoControls.ComboBoxNC
-    Friend WithEvents _label230 As RenlevoControls.LabelNC
-    Friend WithEvents _labelNc58 As RenlevoControls.LabelNC
     Friend WithEvents _dropDownLegendEntryOrder As RenlevoControls.ComboBoxNC
     Friend WithEvents _checkLegendNewColGroup As RenlevoControls.CheckBoxNC
-    Friend WithEvents _label231 As RenlevoControls.LabelNC
-    Friend WithEvents _panelNc139 As RenlevoControls.PanelNC
     Friend WithEvents _checkLegendShowTitle2 As RenlevoControls.CheckBoxNC
-    Friend WithEvents _panelNc101 As RenlevoControls.PanelNC
     Friend WithEvents _btnLegend2Shift As RenlevoControls.ButtonNC
     Friend WithEvents _comboLegend2 As RenlevoControls.ComboBoxNC
     Friend WithEvents _btnLegend2Font As RenlevoControls.ButtonNC
@@ -54,7 +36,6 @@ Partial Class QCPlotFrm
     Friend WithEvents _spinRLabVSpace As RenlevoControls.SpinBoxNC
     Friend WithEvents _checkLegendVSpaceRefSym As RenlevoControls.CheckBoxNC
     Friend WithEvents _spinLegendMargBetweenRows As RenlevoControls.SpinBoxNC
-    Friend WithEvents _label174 As RenlevoControls.LabelNC
     Friend WithEvents _listBoxTrendLines As System.Windows.Forms.CheckedListBox
 
 End Class
