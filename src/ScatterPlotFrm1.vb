@@ -24,86 +24,86 @@ Partial Public NotInheritable Class ScatterPlotFrm1
             Dim tn As String = CType(d, TextBox).Name
             Dim NRef As Integer, ng As Integer, gc As Integer
 
-            If tn = GetTextBoxD().Name Then
+            If tn = TextBoxD.Name Then
                 ' The list index is zero-based and the plot collections are one-based, so the
                 ' first row maps to element 1.
-                With _scatterPlot.Line(get_SelectedSeriesListBox().SelectedIndex + 1)
-                    .X1 = GetTextBoxD().Text
+                With _scatterPlot.Line(SelectedSeriesListBox.SelectedIndex + 1)
+                    .X1 = TextBoxD.Text
                 End With
-            ElseIf tn = GetTextBoxB().Name Then
-                With _scatterPlot.Line(get_SelectedSeriesListBox().SelectedIndex + 1)
-                    .X2 = GetTextBoxB().Text
+            ElseIf tn = TextBoxB.Name Then
+                With _scatterPlot.Line(SelectedSeriesListBox.SelectedIndex + 1)
+                    .X2 = TextBoxB.Text
                 End With
-            ElseIf tn = GetTextBoxC().Name Then
-                With _scatterPlot.Line(get_SelectedSeriesListBox().SelectedIndex + 1)
-                    .Y1 = GetTextBoxC().Text
+            ElseIf tn = TextBoxC.Name Then
+                With _scatterPlot.Line(SelectedSeriesListBox.SelectedIndex + 1)
+                    .Y1 = TextBoxC.Text
                 End With
-            ElseIf tn = GetTextBoxA().Name Then
-                With _scatterPlot.Line(get_SelectedSeriesListBox().SelectedIndex + 1)
-                    .Y2 = GetTextBoxA().Text
+            ElseIf tn = TextBoxA.Name Then
+                With _scatterPlot.Line(SelectedSeriesListBox.SelectedIndex + 1)
+                    .Y2 = TextBoxA.Text
                 End With
             ElseIf tn = GetTextBoxE().Name Then
-                With _scatterPlot.Labs.Comments(get_ColorListBox().SelectedIndex + 1)
+                With _scatterPlot.Labs.Comments(ColorListBox.SelectedIndex + 1)
                     .Text = GetTextBoxE().Text
                     ' Keeps the list entry matching the annotation text it stands for.
-                    get_ColorListBox().Items.Item(get_ColorListBox().SelectedIndex) = CStr(GetTextBoxE().Text)
+                    ColorListBox.Items.Item(ColorListBox.SelectedIndex) = CStr(GetTextBoxE().Text)
                 End With
-            ElseIf tn = GetTextBoxG().Name Then
-                With _scatterPlot.Labs.Comments(get_ColorListBox().SelectedIndex + 1)
+            ElseIf tn = TextBoxG.Name Then
+                With _scatterPlot.Labs.Comments(ColorListBox.SelectedIndex + 1)
                     ' Position is stored per layout type; only the slot for this annotation's
                     ' current layout changes.
-                    .LocationV(.LayType) = GetTextBoxG().Text
+                    .LocationV(.LayType) = TextBoxG.Text
                 End With
-            ElseIf tn = GetTextBoxF().Name Then
-                With _scatterPlot.Labs.Comments(get_ColorListBox().SelectedIndex + 1)
-                    .LocationH(.LayType) = GetTextBoxF().Text
+            ElseIf tn = TextBoxF.Name Then
+                With _scatterPlot.Labs.Comments(ColorListBox.SelectedIndex + 1)
+                    .LocationH(.LayType) = TextBoxF.Text
                 End With
 
-            ElseIf tn = GetTextBoxI().Name Then
-                NRef = get_AvailableSeriesListBox().SelectedIndex + 1
+            ElseIf tn = TextBoxI.Name Then
+                NRef = AvailableSeriesListBox.SelectedIndex + 1
                 With _scatterPlot.ExtraSymbols.Ref(NRef)
-                    .LocationX = GetTextBoxI().Text
+                    .LocationX = TextBoxI.Text
                 End With
 
-            ElseIf tn = GetTextBoxH().Name Then
-                NRef = get_AvailableSeriesListBox().SelectedIndex + 1
+            ElseIf tn = TextBoxH.Name Then
+                NRef = AvailableSeriesListBox.SelectedIndex + 1
                 With _scatterPlot.ExtraSymbols.Ref(NRef)
-                    .LocationY = GetTextBoxH().Text
+                    .LocationY = TextBoxH.Text
                 End With
 
-            ElseIf tn = GetTextBoxJ().Name Then
+            ElseIf tn = TextBoxJ.Name Then
                 ' The group list is shown in GroupOrder order, so row 0 maps to group
                 ' GroupOrder(1), not group 1.
-                ng = _scatterPlot.Legend.GroupOrder(get_GroupVariableListBox().SelectedIndex + 1)
-                _scatterPlot.Legend.GLab(ng).TxT.Text = GetTextBoxJ().Text
+                ng = _scatterPlot.Legend.GroupOrder(GroupVariableListBox.SelectedIndex + 1)
+                _scatterPlot.Legend.GLab(ng).TxT.Text = TextBoxJ.Text
 
-            ElseIf tn = GetTextBox12().Name Then
+            ElseIf tn = TextBox12.Name Then
                 ' List rows map to legend entries through these index arrays rather than directly.
-                With _scatterPlot.Legend.TLab(_groupIndexes(get_VariableListBox().SelectedIndex + 1))
-                    .CombiningText = GetTextBox12().Text
+                With _scatterPlot.Legend.TLab(_groupIndexes(VariableListBox.SelectedIndex + 1))
+                    .CombiningText = TextBox12.Text
                 End With
 
-            ElseIf tn = GetTextBoxNC92().Name Then
-                _scatterPlot.Legend.VLab(_vLabIndexes(get_YVariableListBox().SelectedIndex + 1)).TxT.Text = GetTextBoxNC92().Text
+            ElseIf tn = TextBoxNC92.Name Then
+                _scatterPlot.Legend.VLab(_vLabIndexes(YVariableListBox.SelectedIndex + 1)).TxT.Text = TextBoxNC92.Text
 
-            ElseIf tn = GetTextBoxNC94().Name Then
-                _scatterPlot.Legend.SLab(_sLabIndexes(get_XVariableListBox().SelectedIndex + 1)).TxT.Text = GetTextBoxNC94().Text
+            ElseIf tn = TextBoxNC94.Name Then
+                _scatterPlot.Legend.SLab(_sLabIndexes(XVariableListBox.SelectedIndex + 1)).TxT.Text = TextBoxNC94.Text
 
-            ElseIf tn = get_TitleTextBox().Name Then
-                ng = _scatterPlot.Legend.GroupOrder(get_GroupVariableListBox().SelectedIndex + 1)
-                _scatterPlot.Legend.GLab(ng).Title.Text = get_TitleTextBox().Text
+            ElseIf tn = TitleTextBox.Name Then
+                ng = _scatterPlot.Legend.GroupOrder(GroupVariableListBox.SelectedIndex + 1)
+                _scatterPlot.Legend.GLab(ng).Title.Text = TitleTextBox.Text
 
-            ElseIf tn = get_XLabelTextBox().Name Then
-                _scatterPlot.Legend.TLab(_groupIndexes(get_VariableListBox().SelectedIndex + 1)).Title.Text = get_XLabelTextBox().Text
+            ElseIf tn = XLabelTextBox.Name Then
+                _scatterPlot.Legend.TLab(_groupIndexes(VariableListBox.SelectedIndex + 1)).Title.Text = XLabelTextBox.Text
 
-            ElseIf tn = get_YLabelTextBox().Name Then
-                _scatterPlot.Legend.VLab(_vLabIndexes(get_YVariableListBox().SelectedIndex + 1)).Title.Text = get_YLabelTextBox().Text
+            ElseIf tn = YLabelTextBox.Name Then
+                _scatterPlot.Legend.VLab(_vLabIndexes(YVariableListBox.SelectedIndex + 1)).Title.Text = YLabelTextBox.Text
 
-            ElseIf tn = GetTextBox1().Name Then
-                _scatterPlot.Legend.SLab(_sLabIndexes(get_XVariableListBox().SelectedIndex + 1)).Title.Text = GetTextBox1().Text
+            ElseIf tn = TextBox1.Name Then
+                _scatterPlot.Legend.SLab(_sLabIndexes(XVariableListBox.SelectedIndex + 1)).Title.Text = TextBox1.Text
             Else
                 ' Any other text box writes no setting and only refreshes the group list.
-                gc = _scatterPlot.Legend.GroupOrder(get_GroupVariableListBox().SelectedIndex + 1)
+                gc = _scatterPlot.Legend.GroupOrder(GroupVariableListBox.SelectedIndex + 1)
                 PopulateGroupList(gc)
             End If
             ' Every applied edit triggers a background redraw.

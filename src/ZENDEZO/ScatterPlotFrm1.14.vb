@@ -89,7 +89,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
             Case 20, 21
                 'Legend Aabels
                 'Y Group
-                i1 = _scatterPlot.Legend.GroupOrder(get_GroupVariableListBox().SelectedIndex + 1)
+                i1 = _scatterPlot.Legend.GroupOrder(GroupVariableListBox.SelectedIndex + 1)
                 _scatterPlot.Legend.GroupLabels(i1).TxT = CType(_textLineData.Clone, TextLineStructure)
             Case 22, 24
                 'Legend Labels
@@ -100,7 +100,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
             Case 23, 25
                 'Legend Aabels
                 'Z Group
-                _scatterPlot.Legend.TextLabels(_groupIndexes(get_VariableListBox().SelectedIndex + 1)).TxT = CType(_textLineData.Clone, TextLineStructure)
+                _scatterPlot.Legend.TextLabels(_groupIndexes(VariableListBox.SelectedIndex + 1)).TxT = CType(_textLineData.Clone, TextLineStructure)
             Case 26, 28
                 'Legend Labels
                 'X Group
@@ -110,7 +110,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
             Case 27, 29
                 'Legend Aabels
                 'Size Group
-                _scatterPlot.Legend.ValueLabels2(_vLabIndexes(get_YVariableListBox().SelectedIndex + 1)).TxT = CType(_textLineData.Clone, TextLineStructure)
+                _scatterPlot.Legend.ValueLabels2(_vLabIndexes(YVariableListBox.SelectedIndex + 1)).TxT = CType(_textLineData.Clone, TextLineStructure)
             Case 30, 32
                 'Legend Labels
                 'X Group
@@ -120,7 +120,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
             Case 31, 33
                 'Legend Aabels
                 'Symbol Group
-                _scatterPlot.Legend.SymbolLabels(get_XVariableListBox().SelectedIndex + 1).TxT = CType(_textLineData.Clone, TextLineStructure)
+                _scatterPlot.Legend.SymbolLabels(XVariableListBox.SelectedIndex + 1).TxT = CType(_textLineData.Clone, TextLineStructure)
             Case 34
                 'Legend Text second row 
                 _scatterPlot.Legend.Label2 = CType(_textLineData.Clone, TextLineStructure)
@@ -129,22 +129,22 @@ Partial Public NotInheritable Class ScatterPlotFrm1
             Case 35, 36
                 'Legend Aabels
                 'Y Group
-                i = _scatterPlot.Legend.GroupOrder(get_GroupVariableListBox().SelectedIndex + 1)
+                i = _scatterPlot.Legend.GroupOrder(GroupVariableListBox.SelectedIndex + 1)
                 _scatterPlot.Legend.GroupLabels(i).Title = CType(_textLineData.Clone, TextLineStructure)
             Case 37, 38
                 'Legend Aabels
                 'Z Group
-                _scatterPlot.Legend.TextLabels(_groupIndexes(get_VariableListBox().SelectedIndex + 1)).Title = CType(_textLineData.Clone, TextLineStructure)
+                _scatterPlot.Legend.TextLabels(_groupIndexes(VariableListBox.SelectedIndex + 1)).Title = CType(_textLineData.Clone, TextLineStructure)
             Case 39, 40
                 'Legend Aabels
                 'Size Group
-                _scatterPlot.Legend.ValueLabels2(_vLabIndexes(get_YVariableListBox().SelectedIndex + 1)).Title = CType(_textLineData.Clone, TextLineStructure)
+                _scatterPlot.Legend.ValueLabels2(_vLabIndexes(YVariableListBox.SelectedIndex + 1)).Title = CType(_textLineData.Clone, TextLineStructure)
             ' The Title slot for the symbol group goes through _sLabIndexes, so it is found by a
             ' lookup table and not by the row plus one as in codes 31 and 33.
             Case 41, 42
                 'Legend Aabels
                 'Symbol Group
-                _scatterPlot.Legend.SymbolLabels(_sLabIndexes(get_XVariableListBox().SelectedIndex + 1)).Title = CType(_textLineData.Clone, TextLineStructure)
+                _scatterPlot.Legend.SymbolLabels(_sLabIndexes(XVariableListBox.SelectedIndex + 1)).Title = CType(_textLineData.Clone, TextLineStructure)
 
             Case 43
                 'Legend Fill
@@ -497,11 +497,11 @@ Partial Public NotInheritable Class ScatterPlotFrm1
             ' selected, SelectedIndex is -1 and slot 0 is written.
             Case 320
                 'Plot Symbol Line
-                _scatterPlot.Line(1 + get_SelectedSeriesListBox().SelectedIndex).Line = CType(_lineGroups.Clone, LineGroupsStructure)
+                _scatterPlot.Line(1 + SelectedSeriesListBox.SelectedIndex).Line = CType(_lineGroups.Clone, LineGroupsStructure)
             ' Same one-based shift on Comments, driven by the row of the color list.
             Case 321
                 'Comment
-                _scatterPlot.Labs.Comments(1 + get_ColorListBox().SelectedIndex) = CType(_textLineData.Clone, TextLineStructure)
+                _scatterPlot.Labs.Comments(1 + ColorListBox.SelectedIndex) = CType(_textLineData.Clone, TextLineStructure)
             Case 322
                 'Line3
                 Select Case _intFieldJ

@@ -69,27 +69,27 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 
         ' Each button is enabled exactly when its flag is nonzero.
         If _intFieldQ = 0 Then
-            GetButtonC2().Enabled = False
+            ButtonC2.Enabled = False
         Else
-            GetButtonC2().Enabled = True
+            ButtonC2.Enabled = True
         End If
 
         If _intFieldR = 0 Then
-            GetButtonD2().Enabled = False
+            ButtonD2.Enabled = False
         Else
-            GetButtonD2().Enabled = True
+            ButtonD2.Enabled = True
         End If
 
         If _intFieldS = 0 Then
-            GetButtonG2().Enabled = False
+            ButtonG2.Enabled = False
         Else
-            GetButtonG2().Enabled = True
+            ButtonG2.Enabled = True
         End If
 
         If _intFieldT = 0 Then
-            GetButton01().Enabled = False
+            Button01.Enabled = False
         Else
-            GetButton01().Enabled = True
+            Button01.Enabled = True
         End If
 
     End Sub

@@ -11,27 +11,27 @@ Partial Public NotInheritable Class ScatterPlotFrm1
         ' Setup " Legend In Plot? " RadioButtons
         If Not _isInitialized Then
 
-            AddHandler GetLegendRadio01().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetLegendRadio02().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetLegendRadio03().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetLegendRadio04().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetLegendRadio05().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetLegendRadio06().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetLegendRadio07().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetLegendRadio08().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetLegendRadio09().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetLegendRadio10().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetLegendRadio11().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetLegendRadio12().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetLegendRadio13().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetLegendRadio14().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetLegendRadio15().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetLegendRadio16().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetLegendRadio17().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetLegendRadio18().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetLegendRadio19().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetLegendRadio20().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetLegendRadio21().CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler LegendRadio01.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler LegendRadio02.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler LegendRadio03.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler LegendRadio04.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler LegendRadio05.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler LegendRadio06.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler LegendRadio07.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler LegendRadio08.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler LegendRadio09.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler LegendRadio10.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler LegendRadio11.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler LegendRadio12.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler LegendRadio13.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler LegendRadio14.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler LegendRadio15.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler LegendRadio16.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler LegendRadio17.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler LegendRadio18.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler LegendRadio19.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler LegendRadio20.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler LegendRadio21.CheckedChanged, AddressOf OnLegendPositionChecked
             AddHandler GetRadioButtonNC104().CheckedChanged, AddressOf OnLegendPositionChecked
             AddHandler GetRadioButtonNC102().CheckedChanged, AddressOf OnLegendPositionChecked
             AddHandler GetRadioButtonNC100().CheckedChanged, AddressOf OnLegendPositionChecked
@@ -46,18 +46,18 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 ' Position 12 has no button outside the plot; that value, or any Inside value
                 ' other than 0 or 1, leaves the current check unchanged.
                 Select Case _scatterPlot.Legend.Position
-                    Case 0 : GetLegendRadio01().Checked = True
-                    Case 1 : GetLegendRadio02().Checked = True
-                    Case 2 : GetLegendRadio03().Checked = True
-                    Case 3 : GetLegendRadio19().Checked = True
-                    Case 4 : GetLegendRadio20().Checked = True
-                    Case 5 : GetLegendRadio21().Checked = True
-                    Case 6 : GetLegendRadio04().Checked = True
-                    Case 7 : GetLegendRadio09().Checked = True
-                    Case 8 : GetLegendRadio14().Checked = True
-                    Case 9 : GetLegendRadio08().Checked = True
-                    Case 10 : GetLegendRadio13().Checked = True
-                    Case 11 : GetLegendRadio18().Checked = True
+                    Case 0 : LegendRadio01.Checked = True
+                    Case 1 : LegendRadio02.Checked = True
+                    Case 2 : LegendRadio03.Checked = True
+                    Case 3 : LegendRadio19.Checked = True
+                    Case 4 : LegendRadio20.Checked = True
+                    Case 5 : LegendRadio21.Checked = True
+                    Case 6 : LegendRadio04.Checked = True
+                    Case 7 : LegendRadio09.Checked = True
+                    Case 8 : LegendRadio14.Checked = True
+                    Case 9 : LegendRadio08.Checked = True
+                    Case 10 : LegendRadio13.Checked = True
+                    Case 11 : LegendRadio18.Checked = True
                     Case 13 : GetRadioButtonNC104().Checked = True
                     Case 14 : GetRadioButtonNC102().Checked = True
                     Case 15 : GetRadioButtonNC100().Checked = True
@@ -67,15 +67,15 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 ' Inside the plot only positions 0 to 5, 7, 10 and 12 have a button; any other
                 ' position checks nothing.
                 Select Case _scatterPlot.Legend.Position
-                    Case 0 : GetLegendRadio05().Checked = True
-                    Case 1 : GetLegendRadio06().Checked = True
-                    Case 2 : GetLegendRadio07().Checked = True
-                    Case 3 : GetLegendRadio15().Checked = True
-                    Case 4 : GetLegendRadio16().Checked = True
-                    Case 5 : GetLegendRadio17().Checked = True
-                    Case 7 : GetLegendRadio10().Checked = True
-                    Case 12 : GetLegendRadio11().Checked = True
-                    Case 10 : GetLegendRadio12().Checked = True
+                    Case 0 : LegendRadio05.Checked = True
+                    Case 1 : LegendRadio06.Checked = True
+                    Case 2 : LegendRadio07.Checked = True
+                    Case 3 : LegendRadio15.Checked = True
+                    Case 4 : LegendRadio16.Checked = True
+                    Case 5 : LegendRadio17.Checked = True
+                    Case 7 : LegendRadio10.Checked = True
+                    Case 12 : LegendRadio11.Checked = True
+                    Case 10 : LegendRadio12.Checked = True
                 End Select
         End Select
 
@@ -142,26 +142,26 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 ' 0 when nothing is selected.
                 Select Case _scatterPlot.Axis(2).Scale
                     Case 1
-                        GetPanelF2().Enabled = False
-                        GetThirdNavButton().Enabled = True
-                        GetFourthNavButton().Enabled = True
+                        PanelF2.Enabled = False
+                        ThirdNavButton.Enabled = True
+                        FourthNavButton.Enabled = True
                     Case 2
-                        GetPanelF2().Enabled = True
-                        GetThirdNavButton().Enabled = False
-                        GetFourthNavButton().Enabled = False
+                        PanelF2.Enabled = True
+                        ThirdNavButton.Enabled = False
+                        FourthNavButton.Enabled = False
                 End Select
             Case 1
                 _scatterPlot.Axis(0).Scale = GetComboBox02().SelectedIndex + 1
                 _scatterPlot.Axis(1).Scale = GetComboBox02().SelectedIndex + 1
                 Select Case _scatterPlot.Axis(1).Scale
                     Case 1
-                        GetPanel05().Enabled = False
-                        GetFirstNavButton().Enabled = True
-                        GetSecondNavButton().Enabled = True
+                        Panel05.Enabled = False
+                        FirstNavButton.Enabled = True
+                        SecondNavButton.Enabled = True
                     Case 2
-                        GetPanel05().Enabled = True
-                        GetFirstNavButton().Enabled = False
-                        GetSecondNavButton().Enabled = False
+                        Panel05.Enabled = True
+                        FirstNavButton.Enabled = False
+                        SecondNavButton.Enabled = False
                 End Select
         End Select
 

@@ -293,7 +293,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 			End If
 			_intFieldAa = 0
 			' The worker gets the plot and the input as a two-element array, in this order.
-			GetBackgroundWorker1().RunWorkerAsync(New Object() {_scatterPlot, PlotInput})
+			BackgroundWorker1.RunWorkerAsync(New Object() {_scatterPlot, PlotInput})
 		Else
 			_intFieldAa = 1
 		End If
@@ -370,7 +370,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 
 		' Moves every tab page control into BorderPanel2. After this the tab pages hold no
 		' controls, so LoadTexts must run first or its labels are never found.
-		For Each tpg In GetMainTabs().TabPages
+		For Each tpg In MainTabs.TabPages
 			For Each ctl In tpg.Controls
 				GetBorderPanel2().Controls.Add(ctl)
 			Next
@@ -385,7 +385,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 		Next
 
 		' A simulated left click on button 5 sets the section that is shown first.
-		Me.SelectButtonOnClick(GetOrangeButton5(), New System.Windows.Forms.MouseEventArgs(System.Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
+		Me.SelectButtonOnClick(OrangeButton5, New System.Windows.Forms.MouseEventArgs(System.Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
 
 	End Sub
 
@@ -447,7 +447,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 			End If
 		Next
 
-		For Each tpg In GetMainTabs().TabPages
+		For Each tpg In MainTabs.TabPages
 			For Each ctl2 In tpg.Controls
 				If TypeOf ctl2 Is PanelLabelTop Then
 					labIndex = SeriesModule.ParseIntegerField(ctl2.Name)

@@ -92,7 +92,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                                     ' Accepts only a button whose bottom lies within one
                                     ' heading-line height above the current top. With a height of
                                     ' 20 and Top = 100, Bottom must be 80 to 100.
-                                    If ctrl.Bottom <= _tabButtonHidden.Top And ctrl.Bottom >= _tabButtonHidden.Top - GetFifthHeadingLine().Height Then
+                                    If ctrl.Bottom <= _tabButtonHidden.Top And ctrl.Bottom >= _tabButtonHidden.Top - FifthHeadingLine.Height Then
                                         SelectButtonOnClick(ctrl, New MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
                                         ctrl.Focus()
                                         Exit For
@@ -107,7 +107,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                                     ' Mirror of the Up rule: the next button's top must lie
                                     ' between the current bottom and one heading-line height below
                                     ' it.
-                                    If ctrl.Top >= _tabButtonHidden.Bottom And ctrl.Top <= _tabButtonHidden.Bottom + GetFifthHeadingLine().Height Then
+                                    If ctrl.Top >= _tabButtonHidden.Bottom And ctrl.Top <= _tabButtonHidden.Bottom + FifthHeadingLine.Height Then
                                         SelectButtonOnClick(ctrl, New MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
                                         ctrl.Focus()
                                         Exit For
@@ -122,7 +122,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
         ElseIf keyData = Keys.Tab And GetButtonNC2().Focused Then
             If GlobalSettings.PlotWidth = 0 Then
 
-                GetResetButton().Focus()
+                ResetButton.Focus()
                 result = True
             End If
         End If
@@ -158,15 +158,15 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 
             Dim isCollapsed As Boolean = GlobalSettings.PlotWidth = 0
             Dim btn As Button = GetButtonNC2()
-            Dim curvedPanel As Panel = GetPanelCurvedNC1()
-            Dim panel As Panel = GetPanelNC9()
+            Dim curvedPanel As Panel = PanelCurvedNC1
+            Dim panel As Panel = PanelNC9
             Dim splitter As SplitContainer = GetSplitContainer1()
 
             ChartHelpers.TogglePanelCollapse(isCollapsed, btn, curvedPanel, panel, splitter)
 
-            SetSplitContainer1(splitter)
-            SetPanelNC9(CType(panel, PanelNC))
-            SetPanelCurvedNC1(CType(curvedPanel, PanelCurvedNC))
+            SplitContainer1 = splitter
+            PanelNC9 = CType(panel, PanelNC)
+            PanelCurvedNC1 = CType(curvedPanel, PanelCurvedNC)
             SetButtonNC2(CType(btn, ButtonNC))
 
         End If
@@ -202,7 +202,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 
     Private Sub OnProxyButtonClick(ByVal sender As Object, ByVal e As EventArgs)
 
-        GetPrimaryButton().PerformClick()
+        PrimaryButton.PerformClick()
 
     End Sub
 
@@ -210,10 +210,10 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 
         ' CheckedChanged events raised before _isInitialized is set are ignored.
         If _isInitialized Then
-            Dim isChecked As Boolean = GetCheckBoxNC6().Checked
-            Dim pic As PictureBox = GetPictureBoxNC1()
+            Dim isChecked As Boolean = CheckBoxNC6.Checked
+            Dim pic As PictureBox = PictureBoxNC1
             ChartHelpers.ApplyPictureDisplayMode(isChecked, pic, 0)
-            SetPictureBoxNC1(CType(pic, PictureBoxNC))
+            PictureBoxNC1 = CType(pic, PictureBoxNC)
         End If
 
     End Sub

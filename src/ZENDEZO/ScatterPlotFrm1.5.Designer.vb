@@ -2,19 +2,14 @@ Namespace ZENDEZO
 Partial Class ScatterPlotFrm1
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents _comboBottomLabel As RenlevoControls.ComboBoxNC
     Friend WithEvents _btnBottomAxisLabelFont As RenlevoControls.ButtonNC
-    Friend WithEvents _panelNc11 As RenlevoControls.PanelNC
     Friend WithEvents _btnRightLabelShift As RenlevoControls.ButtonNC
     Friend WithEvents _comboRightLabel As RenlevoControls.ComboBoxNC
     Friend WithEvents _btnRightAxisLabelFont As RenlevoControls.ButtonNC
-    Friend WithEvents _panel3 As RenlevoControls.PanelNC
     Friend WithEvents _btnRightAxisLine As RenlevoControls.SplitButton
     Friend WithEvents _btnTopAxisLine As RenlevoControls.SplitButton
-    Friend WithEvents _panelNc34 As RenlevoControls.PanelNC
     Friend WithEvents _btnRightRefLabShift As RenlevoControls.ButtonNC
     Friend WithEvents _btnRightRefLabFont As RenlevoControls.ButtonNC
-    Friend WithEvents _panelNc35 As RenlevoControls.PanelNC
     Friend WithEvents _btnTopRefLabShift As RenlevoControls.ButtonNC
     Friend WithEvents _btnTopRefLabFont As RenlevoControls.ButtonNC
     Friend WithEvents _btnRightMinorTick As RenlevoControls.ButtonNC
@@ -37,12 +32,6 @@ Partial Class ScatterPlotFrm1
     Friend WithEvents _btnTitleLeft1Font As RenlevoControls.ButtonNC
     Friend WithEvents _checkTitleLeft1 As RenlevoControls.CheckBoxNC
     Friend WithEvents _checkTitleLeft2 As RenlevoControls.CheckBoxNC
-    Friend WithEvents _panel12 As RenlevoControls.PanelNC
-    Friend WithEvents _headingUnderline14 As RenlevoControls.HeadingUnderline
-    Friend WithEvents _label146 As RenlevoControls.LabelNC
-    Friend WithEvents _label151 As RenlevoControls.LabelNC
-    Friend WithEvents _label160 As RenlevoControls.LabelNC
-    Friend WithEvents _label161 As RenlevoControls.LabelNC
     Friend WithEvents _spinBorderTop As RenlevoControls.SpinBoxNC
     Friend WithEvents _spinBorderBottom As RenlevoControls.SpinBoxNC
     Friend WithEvents _spinBorderRight As RenlevoControls.SpinBoxNC
@@ -50,12 +39,5 @@ Partial Class ScatterPlotFrm1
     Friend WithEvents _tabButton12 As RenlevoControls.ButtonOrange
     Friend WithEvents _tabPage12Main As System.Windows.Forms.TabPage
     Friend WithEvents _tabPanel12 As RenlevoControls.PanelLabelTop
-    Friend WithEvents _panelBlueBorder3 As RenlevoControls.PanelBlueBorder
-    Friend WithEvents _panelNc40 As RenlevoControls.PanelNC
-    Friend WithEvents _headingUnderline17 As RenlevoControls.HeadingUnderline
-    Friend WithEvents _labelNc29 As RenlevoControls.LabelNC
-    Friend WithEvents _labelNc30 As RenlevoControls.LabelNC
-    Friend WithEvents _labelNc31 As RenlevoControls.LabelNC
-    Friend WithEvents _labelNc34 As RenlevoControls.LabelNC
 End Class
 End Namespace

@@ -14,31 +14,31 @@ Partial Public NotInheritable Class ScatterPlotFrm1
         Cursor.Current = Cursors.WaitCursor
 
 
-        GetCheckBoxNC6().Checked = GlobalSettings.ShowLegend
+        CheckBoxNC6.Checked = GlobalSettings.ShowLegend
         Dim showLegend As Boolean = GlobalSettings.ShowLegend
-        Dim pictureBox As PictureBox = GetPictureBoxNC1()
+        Dim pictureBox As PictureBox = PictureBoxNC1
         ChartHelpers.ApplyPictureDisplayMode(showLegend, pictureBox, 0)
-        SetPictureBoxNC1(DirectCast(pictureBox, RenlevoControls.PictureBoxNC))
-        Dim panel As Panel = GetSecondaryPanel()
-        Dim orangeButton As RenlevoControls.ButtonOrange = GetOrangeButton()
-        Dim menuItem As ToolStripMenuItem = GetFileMenuItem()
+        PictureBoxNC1 = DirectCast(pictureBox, RenlevoControls.PictureBoxNC)
+        Dim panel As Panel = SecondaryPanel
+        Dim orangeButton As RenlevoControls.ButtonOrange = OrangeButton
+        Dim menuItem As ToolStripMenuItem = FileMenuItem
         CurveFitting.AddVideoMenuItems(panel, orangeButton, menuItem)
-        SetFileMenuItem2(menuItem)
-        SetOrangeButton(orangeButton)
-        SetSecondaryPanel(DirectCast(panel, RenlevoControls.PanelNC))
+        FileMenuItem2 = menuItem
+        OrangeButton = orangeButton
+        SecondaryPanel = DirectCast(panel, RenlevoControls.PanelNC)
 
-        GetCloseButton().Visible = GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test
+        CloseButton.Visible = GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test
 
         'Check if we have the Y-Intercept checkbox create on the Form
         If PlotInput.ScatterParms.ShowNoInt = 0 Then
 
-            GetCheckBox062().Visible = False
+            CheckBox062.Visible = False
 
         End If
 
 
         If PlotInput.ScatterParms.ShowAlpha = 0 Then
-            GetLabel02().Visible = False
+            Label02.Visible = False
             GetSpinBox03().Visible = False
             GetSpinBox04().Visible = False
             GetSpinBox01().Visible = False
@@ -126,7 +126,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 
         ' The third heading line follows the second, so this must come after the Select sets the
         ' second.
-        GetThirdHeadingLine().Visible = GetSecondHeadingLine().Visible
+        ThirdHeadingLine.Visible = GetSecondHeadingLine().Visible
 
         Me._stringFieldB = StringTable.ReadString(47414)
 
@@ -156,16 +156,16 @@ Partial Public NotInheritable Class ScatterPlotFrm1
             ' Resize reuses this value until the user moves the main splitter.
             _intFieldW = _defaultSplitterDistance
             GetMainSplitter().SplitterDistance = _defaultSplitterDistance
-            GetSecondSplitter().SplitterDistance = ImageFactory.ScaleX(117)
+            SecondSplitter.SplitterDistance = ImageFactory.ScaleX(117)
             GetMainSplitter().IsSplitterFixed = False
-            GetSecondSplitter().IsSplitterFixed = True
+            SecondSplitter.IsSplitterFixed = True
             GetSplitContainer1().IsSplitterFixed = False
             GetSplitContainer1().Panel1MinSize = GlobalSettings.DefaultUpdateCheckDays
             GetSplitContainer1().Panel2MinSize = 0
 
             If GlobalSettings.CurrentUserInfo.AdjustShapes Then
-                GetPlotAreaShape().Location = New Point(ImageFactory.ScaleX(GetPlotAreaShape().Left), ImageFactory.ScaleY(GetPlotAreaShape().Top) + 1)
-                GetPlotAreaShape().Size = New Size(ImageFactory.ScaleX(GetPlotAreaShape().Width), ImageFactory.ScaleY(GetPlotAreaShape().Height))
+                PlotAreaShape.Location = New Point(ImageFactory.ScaleX(PlotAreaShape.Left), ImageFactory.ScaleY(PlotAreaShape.Top) + 1)
+                PlotAreaShape.Size = New Size(ImageFactory.ScaleX(PlotAreaShape.Width), ImageFactory.ScaleY(PlotAreaShape.Height))
                 ImageFactory.AdjustCaptionOffset(Me, ComboBox09().Height + 2)
             End If
 
@@ -208,7 +208,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
         ' When _intFieldZ is 1, the worker is asked to cancel and the temporary plot file is not
         ' deleted here. It is deleted only when _intFieldZ is 0.
         If _intFieldZ = 1 Then
-            GetBackgroundWorker1().CancelAsync()
+            BackgroundWorker1.CancelAsync()
         End If
 
 
@@ -232,12 +232,12 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 
         Dim splitter As SplitContainer = GetMainSplitter()
         ChartHelpers.SetSplitPanelCollapse(SplitPos, splitter)
-        SetMainSplitter(splitter)
+        MainSplitter = splitter
 
 
         splitter = GetSplitContainer1()
         ChartHelpers.UpdateSplitFixedPanel(splitter)
-        SetSplitContainer1(splitter)
+        SplitContainer1 = splitter
 
     End Sub
 
@@ -266,7 +266,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 
             Dim splitter As SplitContainer = GetMainSplitter()
             ChartHelpers.SetSplitPanelCollapse(SplitPos, splitter)
-            SetMainSplitter(splitter)
+            MainSplitter = splitter
         End If
 
     End Sub

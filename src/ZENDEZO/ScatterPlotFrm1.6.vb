@@ -16,18 +16,18 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 
             FocusName = CType(sender, ComboBox).Name
 
-            If (FocusName = GetComboBox37.Name) Then
+            If (FocusName = ComboBox37.Name) Then
                 ' SelectedIndex is zero-based and _groupIndexes is read one-based. For example,
                 ' the third item (SelectedIndex 2) edits TLab(_groupIndexes(3)).
-                _scatterPlot.Legend.TLab(_groupIndexes(VariableListBox.SelectedIndex + 1)).TxT.Text = GetComboBox37.Text
-            ElseIf (FocusName = GetComboBox342.Name) Then
-                _scatterPlot.Axis(0).Label.Text = GetComboBox342.Text
-            ElseIf (FocusName = GetComboBoxSlot05.Name) Then
-                _scatterPlot.Axis(1).Label.Text = GetComboBoxSlot05.Text
-            ElseIf (FocusName = GetComboBox38.Name) Then
-                _scatterPlot.Axis(2).Label.Text = GetComboBox38.Text
-            ElseIf (FocusName = GetComboBox13.Name) Then
-                _scatterPlot.Axis(3).Label.Text = GetComboBox13.Text
+                _scatterPlot.Legend.TLab(_groupIndexes(VariableListBox.SelectedIndex + 1)).TxT.Text = ComboBox37.Text
+            ElseIf (FocusName = ComboBox342.Name) Then
+                _scatterPlot.Axis(0).Label.Text = ComboBox342.Text
+            ElseIf (FocusName = ComboBoxSlot05.Name) Then
+                _scatterPlot.Axis(1).Label.Text = ComboBoxSlot05.Text
+            ElseIf (FocusName = ComboBox38.Name) Then
+                _scatterPlot.Axis(2).Label.Text = ComboBox38.Text
+            ElseIf (FocusName = ComboBox13.Name) Then
+                _scatterPlot.Axis(3).Label.Text = ComboBox13.Text
             ElseIf (FocusName = ComboBox09.Name) Then
                 _scatterPlot.Labs.Title1(2).Text = ComboBox09.Text
             ElseIf (FocusName = ComboBox08.Name) Then
@@ -36,84 +36,84 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 _scatterPlot.Labs.Title1(3).Text = ComboBox07.Text
             ElseIf (FocusName = ComboBox06.Name) Then
                 _scatterPlot.Labs.Title2(3).Text = ComboBox06.Text
-            ElseIf (FocusName = GetComboBoxSlot32.Name) Then
-                _scatterPlot.Labs.Title1(0).Text = GetComboBoxSlot32.Text
-            ElseIf (FocusName = GetComboBoxSlot29.Name) Then
-                _scatterPlot.Labs.Title2(0).Text = GetComboBoxSlot29.Text
-            ElseIf (FocusName = GetComboBoxSlot24.Name) Then
-                _scatterPlot.Labs.Title1(1).Text = GetComboBoxSlot24.Text
-            ElseIf (FocusName = GetComboBoxSlot21.Name) Then
-                _scatterPlot.Labs.Title2(1).Text = GetComboBoxSlot21.Text
+            ElseIf (FocusName = ComboBoxSlot32.Name) Then
+                _scatterPlot.Labs.Title1(0).Text = ComboBoxSlot32.Text
+            ElseIf (FocusName = ComboBoxSlot29.Name) Then
+                _scatterPlot.Labs.Title2(0).Text = ComboBoxSlot29.Text
+            ElseIf (FocusName = ComboBoxSlot24.Name) Then
+                _scatterPlot.Labs.Title1(1).Text = ComboBoxSlot24.Text
+            ElseIf (FocusName = ComboBoxSlot21.Name) Then
+                _scatterPlot.Labs.Title2(1).Text = ComboBoxSlot21.Text
             ElseIf (FocusName = ComboBox05.Name) Then
                 _scatterPlot.Legend.Label.Text = ComboBox05.Text
             ElseIf (FocusName = YAxisComboBox.Name) Then
                 _scatterPlot.Legend.Label2.Text = YAxisComboBox.Text
-            ElseIf (FocusName = GetComboBox12.Name) Then
+            ElseIf (FocusName = ComboBox12.Name) Then
                 ' Axes 0 and 1 share one reference maximum. Axis 0 takes the typed text first and
                 ' axis 1 is copied from it, so the two never differ.
-                _scatterPlot.Axis(0).Ref.MaxHold = GetComboBox12.Text
+                _scatterPlot.Axis(0).Ref.MaxHold = ComboBox12.Text
                 _scatterPlot.Axis(1).Ref.MaxHold = _scatterPlot.Axis(0).Ref.MaxHold
-            ElseIf (FocusName = GetComboBox14.Name) Then
-                _scatterPlot.Axis(0).Ref.MinHold = GetComboBox14.Text
+            ElseIf (FocusName = ComboBox14.Name) Then
+                _scatterPlot.Axis(0).Ref.MinHold = ComboBox14.Text
                 _scatterPlot.Axis(1).Ref.MinHold = _scatterPlot.Axis(0).Ref.MinHold
-            ElseIf (FocusName = GetComboBox08.Name) Then
+            ElseIf (FocusName = ComboBox08.Name) Then
                 ' Axes 3 and 2 share their reference limits the same way, with axis 3 as the
                 ' source.
-                _scatterPlot.Axis(3).Ref.MaxHold = GetComboBox08.Text
+                _scatterPlot.Axis(3).Ref.MaxHold = ComboBox08.Text
                 _scatterPlot.Axis(2).Ref.MaxHold = _scatterPlot.Axis(3).Ref.MaxHold
-            ElseIf (FocusName = GetComboBox102.Name) Then
-                _scatterPlot.Axis(3).Ref.MinHold = GetComboBox102.Text
+            ElseIf (FocusName = ComboBox102.Name) Then
+                _scatterPlot.Axis(3).Ref.MinHold = ComboBox102.Text
                 _scatterPlot.Axis(2).Ref.MinHold = _scatterPlot.Axis(3).Ref.MinHold
-            ElseIf (FocusName = GetComboBox20.Name) Then
-                _scatterPlot.Axis(0).Ref.MaxLineStr = GetComboBox20.Text
+            ElseIf (FocusName = ComboBox20.Name) Then
+                _scatterPlot.Axis(0).Ref.MaxLineStr = ComboBox20.Text
                 _scatterPlot.Axis(1).Ref.MaxLineStr = _scatterPlot.Axis(0).Ref.MaxLineStr
-            ElseIf (FocusName = GetComboBox22.Name) Then
-                _scatterPlot.Axis(0).Ref.MinLineStr = GetComboBox22.Text
+            ElseIf (FocusName = ComboBox22.Name) Then
+                _scatterPlot.Axis(0).Ref.MinLineStr = ComboBox22.Text
                 _scatterPlot.Axis(1).Ref.MinLineStr = _scatterPlot.Axis(0).Ref.MinLineStr
-            ElseIf (FocusName = GetComboBox16.Name) Then
-                _scatterPlot.Axis(3).Ref.MaxLineStr = GetComboBox16.Text
+            ElseIf (FocusName = ComboBox16.Name) Then
+                _scatterPlot.Axis(3).Ref.MaxLineStr = ComboBox16.Text
                 _scatterPlot.Axis(2).Ref.MaxLineStr = _scatterPlot.Axis(3).Ref.MaxLineStr
-            ElseIf (FocusName = GetComboBox18.Name) Then
-                _scatterPlot.Axis(3).Ref.MinLineStr = GetComboBox18.Text
+            ElseIf (FocusName = ComboBox18.Name) Then
+                _scatterPlot.Axis(3).Ref.MinLineStr = ComboBox18.Text
                 _scatterPlot.Axis(2).Ref.MinLineStr = _scatterPlot.Axis(3).Ref.MinLineStr
-            ElseIf (FocusName = GetComboBox30.Name) Then
-                _scatterPlot.Axis(3).CrossesAxis = GetComboBox30.Text
-            ElseIf (FocusName = GetComboBox28.Name) Then
-                _scatterPlot.Axis(2).CrossesAxis = GetComboBox28.Text
-            ElseIf (FocusName = GetComboBox24.Name) Then
-                _scatterPlot.Axis(0).CrossesAxis = GetComboBox24.Text
-            ElseIf (FocusName = GetComboBox26.Name) Then
-                _scatterPlot.Axis(1).CrossesAxis = GetComboBox26.Text
-            ElseIf (FocusName = GetComboBoxNC4.Name) Then
+            ElseIf (FocusName = ComboBox30.Name) Then
+                _scatterPlot.Axis(3).CrossesAxis = ComboBox30.Text
+            ElseIf (FocusName = ComboBox28.Name) Then
+                _scatterPlot.Axis(2).CrossesAxis = ComboBox28.Text
+            ElseIf (FocusName = ComboBox24.Name) Then
+                _scatterPlot.Axis(0).CrossesAxis = ComboBox24.Text
+            ElseIf (FocusName = ComboBox26.Name) Then
+                _scatterPlot.Axis(1).CrossesAxis = ComboBox26.Text
+            ElseIf (FocusName = ComboBoxNC4.Name) Then
                 ' The flag is set before CDbl runs, so it stays 1 even when the text is not a
                 ' number and CDbl throws InvalidCastException.
                 _exGroupChanged = 1
-                _scatterPlot.Ex.XMin = CDbl(GetComboBoxNC4.Text)
-            ElseIf (FocusName = GetComboBoxNC3.Name) Then
+                _scatterPlot.Ex.XMin = CDbl(ComboBoxNC4.Text)
+            ElseIf (FocusName = ComboBoxNC3.Name) Then
                 _exGroupChanged = 1
-                _scatterPlot.Ex.XMax = CDbl(GetComboBoxNC3.Text)
-            ElseIf (FocusName = GetComboBoxNC6.Name) Then
+                _scatterPlot.Ex.XMax = CDbl(ComboBoxNC3.Text)
+            ElseIf (FocusName = ComboBoxNC6.Name) Then
                 _exGroupChanged = 1
-                _scatterPlot.Ex.YMin = CDbl(GetComboBoxNC6.Text)
-            ElseIf (FocusName = GetComboBoxNC5.Name) Then
+                _scatterPlot.Ex.YMin = CDbl(ComboBoxNC6.Text)
+            ElseIf (FocusName = ComboBoxNC5.Name) Then
                 _exGroupChanged = 1
-                _scatterPlot.Ex.YMax = CDbl(GetComboBoxNC5.Text)
-            ElseIf (FocusName = GetComboBoxNC2.Name) Then
+                _scatterPlot.Ex.YMax = CDbl(ComboBoxNC5.Text)
+            ElseIf (FocusName = ComboBoxNC2.Name) Then
                 ' Each grid line box stores its text first. BuildExtraLines is then given all four
                 ' grid lines, so the extra lines always reflect every current grid line text.
-                _scatterPlot.GridLine1(0).Txt = GetComboBoxNC2.Text
+                _scatterPlot.GridLine1(0).Txt = ComboBoxNC2.Text
                 PlotFormFactory.BuildExtraLines(_scatterPlot.NumExtraLines, _scatterPlot.ExtraLines, _scatterPlot.ExtraLineAddEnds, _scatterPlot.GridLine1(0), _scatterPlot.GridLine2(0), _scatterPlot.GridLine1(1), _scatterPlot.GridLine2(1))
                 RebuildVerticalLabels()
-            ElseIf (FocusName = GetComboBox32.Name) Then
-                _scatterPlot.GridLine2(0).Txt = GetComboBox32.Text
+            ElseIf (FocusName = ComboBox32.Name) Then
+                _scatterPlot.GridLine2(0).Txt = ComboBox32.Text
                 PlotFormFactory.BuildExtraLines(_scatterPlot.NumExtraLines, _scatterPlot.ExtraLines, _scatterPlot.ExtraLineAddEnds, _scatterPlot.GridLine1(0), _scatterPlot.GridLine2(0), _scatterPlot.GridLine1(1), _scatterPlot.GridLine2(1))
                 RebuildVerticalLabels()
-            ElseIf (FocusName = GetComboBoxNC1.Name) Then
-                _scatterPlot.GridLine1(1).Txt = GetComboBoxNC1.Text
+            ElseIf (FocusName = ComboBoxNC1.Name) Then
+                _scatterPlot.GridLine1(1).Txt = ComboBoxNC1.Text
                 PlotFormFactory.BuildExtraLines(_scatterPlot.NumExtraLines, _scatterPlot.ExtraLines, _scatterPlot.ExtraLineAddEnds, _scatterPlot.GridLine1(0), _scatterPlot.GridLine2(0), _scatterPlot.GridLine1(1), _scatterPlot.GridLine2(1))
                 RebuildVerticalLabels()
-            ElseIf (FocusName = GetComboBox34.Name) Then
-                _scatterPlot.GridLine2(1).Txt = GetComboBox34.Text
+            ElseIf (FocusName = ComboBox34.Name) Then
+                _scatterPlot.GridLine2(1).Txt = ComboBox34.Text
                 PlotFormFactory.BuildExtraLines(_scatterPlot.NumExtraLines, _scatterPlot.ExtraLines, _scatterPlot.ExtraLineAddEnds, _scatterPlot.GridLine1(0), _scatterPlot.GridLine2(0), _scatterPlot.GridLine1(1), _scatterPlot.GridLine2(1))
                 RebuildVerticalLabels()
             End If
@@ -148,10 +148,10 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                     .GLab(.GroupOrder(e.Index + 1)).Show = 0
                     ' The panel's enabled state follows the item most recently checked or
                     ' unchecked, not whether any item is still shown.
-                    GetPanel51.Enabled = False
+                    Panel51.Enabled = False
                 Else
                     .GLab(.GroupOrder(e.Index + 1)).Show = 1
-                    GetPanel51.Enabled = True
+                    Panel51.Enabled = True
                 End If
                 StartBackgroundRedraw()
             End With
@@ -224,10 +224,10 @@ Partial Public NotInheritable Class ScatterPlotFrm1
             With _scatterPlot.Line(ct)
                 If (e.NewValue = CheckState.Unchecked) Then
                     .Active = 0
-                    GetPanelC.Enabled = False
+                    PanelC.Enabled = False
                 Else
                     .Active = 1
-                    GetPanelC.Enabled = True
+                    PanelC.Enabled = True
                 End If
             End With
             ' The vertical legend list is rebuilt after the line's Active flag changes, so it sees
@@ -240,10 +240,10 @@ Partial Public NotInheritable Class ScatterPlotFrm1
             With _scatterPlot.ExtraSymbols.Ref(ct)
                 If e.NewValue = CheckState.Unchecked Then
                     .Active = 0
-                    GetPanelF.Enabled = False
+                    PanelF.Enabled = False
                 Else
                     .Active = 1
-                    GetPanelF.Enabled = True
+                    PanelF.Enabled = True
                 End If
                 ' Legend groups are expanded after the symbol's Active flag is set, and before the
                 ' redraw starts.
@@ -257,10 +257,10 @@ Partial Public NotInheritable Class ScatterPlotFrm1
             With _scatterPlot.Labs.Comments(ct)
                 If e.NewValue = CheckState.Unchecked Then
                     .Active = 0
-                    GetPanelE2.Enabled = False
+                    PanelE2.Enabled = False
                 Else
                     .Active = 1
-                    GetPanelE2.Enabled = True
+                    PanelE2.Enabled = True
                 End If
             End With
 

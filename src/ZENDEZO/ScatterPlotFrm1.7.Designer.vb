@@ -13,18 +13,9 @@ Partial Public NotInheritable Class ScatterPlotFrm1
     Friend WithEvents _tsmMenu10 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _tsmMenu11 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _spinLegendMarginLeft As RenlevoControls.SpinBoxNC
-    Friend WithEvents _label167 As RenlevoControls.LabelNC
-    Friend WithEvents _panel7 As RenlevoControls.PanelNC
     Friend WithEvents _spinExNumGroups As RenlevoControls.SpinBoxNC
-    Friend WithEvents _headingUnderline50 As RenlevoControls.HeadingUnderline
-    Friend WithEvents _label169 As RenlevoControls.LabelNC
-    Friend WithEvents _panel8 As RenlevoControls.PanelNC
-    Friend WithEvents _headingUnderline51 As RenlevoControls.HeadingUnderline
-    Friend WithEvents _tabControlNc1 As RenlevoControls.TabControlNC
     Friend WithEvents _tabPage4Inner As System.Windows.Forms.TabPage
     Friend WithEvents _tabPage8Inner As System.Windows.Forms.TabPage
-    Friend WithEvents _panelNc1 As RenlevoControls.PanelNC
-    Friend WithEvents _panelNc111 As RenlevoControls.PanelNC
     Friend WithEvents _tabPage9Inner As System.Windows.Forms.TabPage
     Friend WithEvents _radio5 As RenlevoControls.RadioButtonNC
     Friend WithEvents _radio14 As RenlevoControls.RadioButtonNC
@@ -47,8 +38,6 @@ Partial Public NotInheritable Class ScatterPlotFrm1
     Friend WithEvents _radio10 As RenlevoControls.RadioButtonNC
     Friend WithEvents _radio7 As RenlevoControls.RadioButtonNC
     Friend WithEvents _radio6 As RenlevoControls.RadioButtonNC
-    Friend WithEvents _panelNc115 As RenlevoControls.PanelNC
-    Friend WithEvents _spinGLabelSymbolSizeI As RenlevoControls.SpinBoxNC
 
 End Class
 End Namespace
