@@ -15,24 +15,24 @@ Partial Public NotInheritable Class MosaicPlotFrm
             Dim ds As ComboBox = sender
             Dim nm As String = ds.Name
 
-            If nm = GetComboBox14().Name Then
+            If nm = ComboBox14.Name Then
 
-                MosaicPlot.Axis(0).Label.Text = GetComboBox14().Text
-
-
-            ElseIf nm = GetComboBox48().Name Then
-
-                MosaicPlot.Axis(1).Label.Text = GetComboBox48().Text
+                MosaicPlot.Axis(0).Label.Text = ComboBox14.Text
 
 
-            ElseIf nm = GetComboBox16().Name Then
+            ElseIf nm = ComboBox48.Name Then
 
-                MosaicPlot.Axis(2).Label.Text = GetComboBox16().Text
+                MosaicPlot.Axis(1).Label.Text = ComboBox48.Text
 
 
-            ElseIf nm = GetComboBox44().Name Then
+            ElseIf nm = ComboBox16.Name Then
 
-                MosaicPlot.Axis(3).Label.Text = GetComboBox44().Text
+                MosaicPlot.Axis(2).Label.Text = ComboBox16.Text
+
+
+            ElseIf nm = ComboBox44.Name Then
+
+                MosaicPlot.Axis(3).Label.Text = ComboBox44.Text
 
 
             ElseIf nm = GetComboBox09().Name Then
@@ -40,121 +40,121 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 MosaicPlot.Labs.Title1(2).Text = GetComboBox09().Text
 
 
-            ElseIf nm = GetComboBox06().Name Then
+            ElseIf nm = ComboBox06.Name Then
 
-                MosaicPlot.Labs.Title2(2).Text = GetComboBox06().Text
-
-
-            ElseIf nm = GetComboBox05().Name Then
-
-                MosaicPlot.Labs.Title1(3).Text = GetComboBox05().Text
+                MosaicPlot.Labs.Title2(2).Text = ComboBox06.Text
 
 
-            ElseIf nm = GetComboBox03().Name Then
+            ElseIf nm = ComboBox05.Name Then
 
-                MosaicPlot.Labs.Title2(3).Text = GetComboBox03().Text
-
-
-            ElseIf nm = GetComboBox32().Name Then
-
-                MosaicPlot.Labs.Title1(0).Text = GetComboBox32().Text
+                MosaicPlot.Labs.Title1(3).Text = ComboBox05.Text
 
 
-            ElseIf nm = GetComboBox23().Name Then
+            ElseIf nm = ComboBox03.Name Then
 
-                MosaicPlot.Labs.Title2(0).Text = GetComboBox23().Text
-
-
-            ElseIf nm = GetComboBox12().Name Then
-
-                MosaicPlot.Labs.Title1(1).Text = GetComboBox12().Text
+                MosaicPlot.Labs.Title2(3).Text = ComboBox03.Text
 
 
-            ElseIf nm = GetComboBox54().Name Then
+            ElseIf nm = ComboBox32.Name Then
 
-                MosaicPlot.Labs.Title2(1).Text = GetComboBox54().Text
-
-
-            ElseIf nm = get_NcComboBoxFifth().Name Then
-
-                MosaicPlot.Legend.Label.Text = get_NcComboBoxFifth().Text
+                MosaicPlot.Labs.Title1(0).Text = ComboBox32.Text
 
 
-            ElseIf nm = GetComboBox8().Name Then
+            ElseIf nm = ComboBox23.Name Then
 
-                MosaicPlot.Legend.Label2.Text = GetComboBox8().Text
+                MosaicPlot.Labs.Title2(0).Text = ComboBox23.Text
 
 
-            ElseIf nm = GetFirstComboBox().Name Then
+            ElseIf nm = ComboBox12.Name Then
 
-                MosaicPlot.Axis(0).Ref.MaxHold = GetFirstComboBox().Text
+                MosaicPlot.Labs.Title1(1).Text = ComboBox12.Text
+
+
+            ElseIf nm = ComboBox54.Name Then
+
+                MosaicPlot.Labs.Title2(1).Text = ComboBox54.Text
+
+
+            ElseIf nm = NcComboBoxFifth.Name Then
+
+                MosaicPlot.Legend.Label.Text = NcComboBoxFifth.Text
+
+
+            ElseIf nm = ComboBox8.Name Then
+
+                MosaicPlot.Legend.Label2.Text = ComboBox8.Text
+
+
+            ElseIf nm = FirstComboBox.Name Then
+
+                MosaicPlot.Axis(0).Ref.MaxHold = FirstComboBox.Text
                 ' Axes 0 and 1 share one upper scale limit, so the value typed for axis 0 is
                 ' copied to axis 1.
                 MosaicPlot.Axis(1).Ref.MaxHold = MosaicPlot.Axis(0).Ref.MaxHold
 
-            ElseIf nm = GetSecondComboBox().Name Then
+            ElseIf nm = SecondComboBox.Name Then
 
-                MosaicPlot.Axis(0).Ref.MinHold = GetSecondComboBox().Text
+                MosaicPlot.Axis(0).Ref.MinHold = SecondComboBox.Text
                 MosaicPlot.Axis(1).Ref.MinHold = MosaicPlot.Axis(0).Ref.MinHold
 
-            ElseIf nm = GetFifthComboBox().Name Then
+            ElseIf nm = FifthComboBox.Name Then
 
-                MosaicPlot.Axis(0).Ref.MaxLineStr = GetFifthComboBox().Text
+                MosaicPlot.Axis(0).Ref.MaxLineStr = FifthComboBox.Text
                 MosaicPlot.Axis(1).Ref.MaxLineStr = MosaicPlot.Axis(0).Ref.MaxLineStr
 
-            ElseIf nm = GetSixthComboBox().Name Then
+            ElseIf nm = SixthComboBox.Name Then
 
-                MosaicPlot.Axis(0).Ref.MinLineStr = GetSixthComboBox().Text
+                MosaicPlot.Axis(0).Ref.MinLineStr = SixthComboBox.Text
                 MosaicPlot.Axis(1).Ref.MinLineStr = MosaicPlot.Axis(0).Ref.MinLineStr
 
-            ElseIf nm = GetThirdComboBox().Name Then
+            ElseIf nm = ThirdComboBox.Name Then
 
-                MosaicPlot.Axis(3).Ref.MaxLineStr = GetThirdComboBox().Text
+                MosaicPlot.Axis(3).Ref.MaxLineStr = ThirdComboBox.Text
                 ' Axes 3 and 2 share reference lines, so axis 3's value is copied to axis 2.
                 MosaicPlot.Axis(2).Ref.MaxLineStr = MosaicPlot.Axis(3).Ref.MaxLineStr
 
-            ElseIf nm = GetFourthComboBox().Name Then
+            ElseIf nm = FourthComboBox.Name Then
 
-                MosaicPlot.Axis(3).Ref.MinLineStr = GetFourthComboBox().Text
+                MosaicPlot.Axis(3).Ref.MinLineStr = FourthComboBox.Text
                 MosaicPlot.Axis(2).Ref.MinLineStr = MosaicPlot.Axis(3).Ref.MinLineStr
 
-            ElseIf nm = GetTenthComboBox().Name Then
+            ElseIf nm = TenthComboBox.Name Then
 
-                MosaicPlot.Axis(3).CrossesAxis = GetTenthComboBox().Text
-
-
-            ElseIf nm = GetNinthComboBox().Name Then
-
-                MosaicPlot.Axis(2).CrossesAxis = GetNinthComboBox().Text
+                MosaicPlot.Axis(3).CrossesAxis = TenthComboBox.Text
 
 
-            ElseIf nm = GetSeventhComboBox().Name Then
+            ElseIf nm = NinthComboBox.Name Then
 
-                MosaicPlot.Axis(0).CrossesAxis = GetSeventhComboBox().Text
-
-
-            ElseIf nm = GetEighthComboBox().Name Then
-
-                MosaicPlot.Axis(1).CrossesAxis = GetEighthComboBox().Text
+                MosaicPlot.Axis(2).CrossesAxis = NinthComboBox.Text
 
 
-            ElseIf nm = GetComboBoxNC2().Name Then
+            ElseIf nm = SeventhComboBox.Name Then
 
-                MosaicPlot.GridLine1(0).Txt = GetComboBoxNC2().Text
+                MosaicPlot.Axis(0).CrossesAxis = SeventhComboBox.Text
+
+
+            ElseIf nm = EighthComboBox.Name Then
+
+                MosaicPlot.Axis(1).CrossesAxis = EighthComboBox.Text
+
+
+            ElseIf nm = ComboBoxNC2.Name Then
+
+                MosaicPlot.GridLine1(0).Txt = ComboBoxNC2.Text
                 ' All extra lines are rebuilt from all four grid lines whenever one changes. The
                 ' legend lines are rebuilt afterwards so they reflect the new lines.
                 PlotFormFactory.BuildExtraLines(MosaicPlot.NumExtraLines, MosaicPlot.ExtraLines, MosaicPlot.ExtraLineAddEnds, MosaicPlot.GridLine1(0), MosaicPlot.GridLine2(0), MosaicPlot.GridLine1(1), MosaicPlot.GridLine2(1))
                 RebuildLegendLines()
-            ElseIf nm = GetComboBoxNC1().Name Then
-                MosaicPlot.GridLine2(0).Txt = GetComboBoxNC1().Text
+            ElseIf nm = ComboBoxNC1.Name Then
+                MosaicPlot.GridLine2(0).Txt = ComboBoxNC1.Text
                 PlotFormFactory.BuildExtraLines(MosaicPlot.NumExtraLines, MosaicPlot.ExtraLines, MosaicPlot.ExtraLineAddEnds, MosaicPlot.GridLine1(0), MosaicPlot.GridLine2(0), MosaicPlot.GridLine1(1), MosaicPlot.GridLine2(1))
                 RebuildLegendLines()
-            ElseIf nm = GetComboBoxNC4().Name Then
-                MosaicPlot.GridLine1(1).Txt = GetComboBoxNC4().Text
+            ElseIf nm = ComboBoxNC4.Name Then
+                MosaicPlot.GridLine1(1).Txt = ComboBoxNC4.Text
                 PlotFormFactory.BuildExtraLines(MosaicPlot.NumExtraLines, MosaicPlot.ExtraLines, MosaicPlot.ExtraLineAddEnds, MosaicPlot.GridLine1(0), MosaicPlot.GridLine2(0), MosaicPlot.GridLine1(1), MosaicPlot.GridLine2(1))
                 RebuildLegendLines()
-            ElseIf nm = GetComboBoxNC3().Name Then
-                MosaicPlot.GridLine2(1).Txt = GetComboBoxNC3().Text
+            ElseIf nm = ComboBoxNC3.Name Then
+                MosaicPlot.GridLine2(1).Txt = ComboBoxNC3.Text
                 PlotFormFactory.BuildExtraLines(MosaicPlot.NumExtraLines, MosaicPlot.ExtraLines, MosaicPlot.ExtraLineAddEnds, MosaicPlot.GridLine1(0), MosaicPlot.GridLine2(0), MosaicPlot.GridLine1(1), MosaicPlot.GridLine2(1))
                 RebuildLegendLines()
             ElseIf nm = GetVariableComboBox().Name Then

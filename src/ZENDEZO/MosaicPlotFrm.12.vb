@@ -18,14 +18,14 @@ Partial Public NotInheritable Class MosaicPlotFrm
         ' Matches on control Name, so the first Case whose Name matches wins. A sender that is not
         ' a SpinBoxNC makes DirectCast throw.
         Select Case DirectCast(sender, SpinBoxNC).Name
-            Case GetRowSpinBox().Name
-                MosaicPlot.Gap1 = GetRowSpinBox().Value
+            Case RowSpinBox.Name
+                MosaicPlot.Gap1 = RowSpinBox.Value
             Case GetColumnSpinBox().Name
                 MosaicPlot.Gap2 = GetColumnSpinBox().Value
-            Case GetHeightSpin().Name
-                MosaicPlot.Gap3 = GetHeightSpin().Value
-            Case GetWidthSpin().Name
-                MosaicPlot.Gap4 = GetWidthSpin().Value
+            Case HeightSpin.Name
+                MosaicPlot.Gap3 = HeightSpin.Value
+            Case WidthSpin.Name
+                MosaicPlot.Gap4 = WidthSpin.Value
 
             Case GetSpinBox28().Name
                 ' LayType chooses which slot of the per-label arrays takes the value. The 0-based
@@ -40,51 +40,51 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 iRow = MosaicPlot.Labs.Comments(GetCheckedListBox5().SelectedIndex + 1).LayType
                 MosaicPlot.Labs.Comments(GetCheckedListBox5().SelectedIndex + 1).ShiftH(iRow) = GetSpinBox31().Value
 
-            Case GetSpinBox5().Name
-                MosaicPlot.PD.DataWidth = GetSpinBox5().Value
-            Case GetSpinBox62().Name
-                MosaicPlot.PD.DataHeight = GetSpinBox62().Value
+            Case SpinBox5.Name
+                MosaicPlot.PD.DataWidth = SpinBox5.Value
+            Case SpinBox62.Name
+                MosaicPlot.PD.DataHeight = SpinBox62.Value
 
-            Case GetSpinBox7().Name
-                MosaicPlot.Legend.MarginInside(0) = GetSpinBox7().Value
-            Case GetSpinBox63().Name
-                MosaicPlot.Legend.MarginInside(1) = GetSpinBox63().Value
-            Case GetSpinBox53().Name
-                MosaicPlot.Legend.MarginInside(2) = GetSpinBox53().Value
-            Case GetSpinBox44().Name
-                MosaicPlot.Legend.MarginInside(3) = GetSpinBox44().Value
-            Case GetSpinBox34().Name
-                MosaicPlot.Legend.MarginInsideBetweenColumns = GetSpinBox34().Value
-            Case GetSpinBox11().Name
-                MosaicPlot.Legend.MarginBetweenRowSections = GetSpinBox11().Value
-            Case GetSpinBox9().Name
-                MosaicPlot.Legend.MarginInsideBetweenSymText = GetSpinBox9().Value
-            Case GetSpinBox1().Name
-                MosaicPlot.Legend.Margin(0) = GetSpinBox1().Value
-            Case GetSpinBox6().Name
-                MosaicPlot.Legend.Margin(1) = GetSpinBox6().Value
-            Case GetSpinBox16().Name
-                MosaicPlot.Legend.Margin(2) = GetSpinBox16().Value
-            Case GetSpinBox25().Name
-                MosaicPlot.Legend.Margin(3) = GetSpinBox25().Value
-            Case GetSpinBox42().Name
-                MosaicPlot.Legend.SpacingAfter = GetSpinBox42().Value
-            Case GetSpinBox52().Name
-                MosaicPlot.Legend.SpacingBefore = GetSpinBox52().Value
-            Case GetSpinBox4().Name
-                MosaicPlot.Legend.ShiftV = GetSpinBox4().Value
-            Case GetSpinBox32().Name
-                MosaicPlot.Legend.ShiftH = GetSpinBox32().Value
-            Case GetSpinBox8().Name
+            Case SpinBox7.Name
+                MosaicPlot.Legend.MarginInside(0) = SpinBox7.Value
+            Case SpinBox63.Name
+                MosaicPlot.Legend.MarginInside(1) = SpinBox63.Value
+            Case SpinBox53.Name
+                MosaicPlot.Legend.MarginInside(2) = SpinBox53.Value
+            Case SpinBox44.Name
+                MosaicPlot.Legend.MarginInside(3) = SpinBox44.Value
+            Case SpinBox34.Name
+                MosaicPlot.Legend.MarginInsideBetweenColumns = SpinBox34.Value
+            Case SpinBox11.Name
+                MosaicPlot.Legend.MarginBetweenRowSections = SpinBox11.Value
+            Case SpinBox9.Name
+                MosaicPlot.Legend.MarginInsideBetweenSymText = SpinBox9.Value
+            Case SpinBox1.Name
+                MosaicPlot.Legend.Margin(0) = SpinBox1.Value
+            Case SpinBox6.Name
+                MosaicPlot.Legend.Margin(1) = SpinBox6.Value
+            Case SpinBox16.Name
+                MosaicPlot.Legend.Margin(2) = SpinBox16.Value
+            Case SpinBox25.Name
+                MosaicPlot.Legend.Margin(3) = SpinBox25.Value
+            Case SpinBox42.Name
+                MosaicPlot.Legend.SpacingAfter = SpinBox42.Value
+            Case SpinBox52.Name
+                MosaicPlot.Legend.SpacingBefore = SpinBox52.Value
+            Case SpinBox4.Name
+                MosaicPlot.Legend.ShiftV = SpinBox4.Value
+            Case SpinBox32.Name
+                MosaicPlot.Legend.ShiftH = SpinBox32.Value
+            Case SpinBox8.Name
                 ' Entry 0 of SLab, GLab and VLab is set by its own spin box. The selected-item
                 ' boxes below reach entries from 1 up through a lookup.
-                MosaicPlot.Legend.SLab(0).SymbolSize = GetSpinBox8().Value
+                MosaicPlot.Legend.SLab(0).SymbolSize = SpinBox8.Value
             Case GetSpinBox14().Name
                 ' _sLabIndexMap turns the list position into an SLab index, so list order and SLab
                 ' order may differ.
                 MosaicPlot.Legend.SLab(_sLabIndexMap(GetCheckedListBox28().SelectedIndex + 1)).SymbolSize = GetSpinBox14().Value
-            Case GetSpinBox13().Name
-                MosaicPlot.Legend.GLab(0).SymbolSize = GetSpinBox13().Value
+            Case SpinBox13.Name
+                MosaicPlot.Legend.GLab(0).SymbolSize = SpinBox13.Value
             Case GetSpinBox35().Name
                 ' GroupOrder maps the displayed list position to the GLab entry to change.
                 iRow = MosaicPlot.Legend.GroupOrder(GetCheckedListBox2().SelectedIndex + 1)
@@ -98,42 +98,42 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 MosaicPlot.Legend.VLab(_rowOrder(GetCheckedListBox1().SelectedIndex + 1)).VerticalSpace = GetWidthSpinBox().Value
             Case GetOpacitySpinBox().Name
                 MosaicPlot.Legend.SLab(_sLabIndexMap(GetCheckedListBox28().SelectedIndex + 1)).VerticalSpace = GetOpacitySpinBox().Value
-            Case GetSpinBox22().Name
-                MosaicPlot.Legend.VLab(0).Width = GetSpinBox22().Value
+            Case SpinBox22.Name
+                MosaicPlot.Legend.VLab(0).Width = SpinBox22.Value
             Case GetGapSpinBox().Name
                 MosaicPlot.Legend.VLab(_rowOrder(GetCheckedListBox1().SelectedIndex + 1)).Width = GetGapSpinBox().Value
-            Case GetSpinBox3().Name
-                MosaicPlot.Legend.VLab(0).Length = GetSpinBox3().Value
+            Case SpinBox3.Name
+                MosaicPlot.Legend.VLab(0).Length = SpinBox3.Value
             Case GetHeightSpinBox().Name
                 MosaicPlot.Legend.VLab(_rowOrder(GetCheckedListBox1().SelectedIndex + 1)).Length = GetHeightSpinBox().Value
 
-            Case GetSpinBox15().Name
-                MosaicPlot.PD.Margin(2) = GetSpinBox15().Value
-            Case GetSpinBox24().Name
-                MosaicPlot.PD.Margin(3) = GetSpinBox24().Value
-            Case GetSpinBox43().Name
-                MosaicPlot.PD.Margin(0) = GetSpinBox43().Value
-            Case GetSpinBox33().Name
-                MosaicPlot.PD.Margin(1) = GetSpinBox33().Value
-            Case GetSpinBoxNC1().Name
-                MosaicPlot.PD.BackgroundTransparency = GetSpinBoxNC1().Value
-            Case GetSpinBox12().Name
-                MosaicPlot.PD.InteriorTransparency = GetSpinBox12().Value
-            Case GetSpinBox23().Name
-                MosaicPlot.Legend.Transparency = GetSpinBox23().Value
-            Case GetSpinBox2().Name
+            Case SpinBox15.Name
+                MosaicPlot.PD.Margin(2) = SpinBox15.Value
+            Case SpinBox24.Name
+                MosaicPlot.PD.Margin(3) = SpinBox24.Value
+            Case SpinBox43.Name
+                MosaicPlot.PD.Margin(0) = SpinBox43.Value
+            Case SpinBox33.Name
+                MosaicPlot.PD.Margin(1) = SpinBox33.Value
+            Case SpinBoxNC1.Name
+                MosaicPlot.PD.BackgroundTransparency = SpinBoxNC1.Value
+            Case SpinBox12.Name
+                MosaicPlot.PD.InteriorTransparency = SpinBox12.Value
+            Case SpinBox23.Name
+                MosaicPlot.Legend.Transparency = SpinBox23.Value
+            Case SpinBox2.Name
                 ' Marks that an Ex factor changed; nothing here resets it to 0.
                 _exFactorChanged = 1
-                MosaicPlot.Ex.NumFactor1 = GetSpinBox2().Value
+                MosaicPlot.Ex.NumFactor1 = SpinBox2.Value
             Case GetScaleSpinBox().Name
                 _exFactorChanged = 1
                 MosaicPlot.Ex.NumFactor2 = GetScaleSpinBox().Value
-            Case GetSpacingSpin().Name
+            Case SpacingSpin.Name
                 _exFactorChanged = 1
-                MosaicPlot.Ex.NumFactor3 = GetSpacingSpin().Value
-            Case GetMarginSpin().Name
+                MosaicPlot.Ex.NumFactor3 = SpacingSpin.Value
+            Case MarginSpin.Name
                 _exFactorChanged = 1
-                MosaicPlot.Ex.NumFactor4 = GetMarginSpin().Value
+                MosaicPlot.Ex.NumFactor4 = MarginSpin.Value
         End Select
         ' Runs after every change that passes the guard, including a sender no Case matched.
         RequestPlot()

@@ -111,39 +111,39 @@ Namespace ZENDEZO
       If _eventsEnabled Then
         If CType(sender, System.Windows.Forms.RadioButton).Checked Then
           Select Case CType(sender, System.Windows.Forms.RadioButton).Name
-            Case GetLinearRadioButton().Name
+            Case LinearRadioButton.Name
               ' Linear sets Orientation to 1 and Log sets it to 0. ApplyAxisLayout follows each
               ' change so the axes match the new value before the redraw.
               MosaicPlot.PD.Orientation = 1
               MosaicPlot.ApplyAxisLayout()
-            Case GetLogRadioButton().Name
+            Case LogRadioButton.Name
               MosaicPlot.PD.Orientation = 0
               MosaicPlot.ApplyAxisLayout()
-            Case GetDodgedRadio().Name
+            Case DodgedRadio.Name
               MosaicPlot.CustomExtendLine = Enums._YesNo.No
               ' The variable list is enabled only while the line is extended (Stacked), and
               ' disabled for Dodged.
               GetVariableComboBox().Enabled = False
-            Case GetStackedRadio().Name
+            Case StackedRadio.Name
               MosaicPlot.CustomExtendLine = Enums._YesNo.Yes
               GetVariableComboBox().Enabled = True
-            Case GetScaleRadio().Name
+            Case ScaleRadio.Name
               MosaicPlot.BarS.BarOrDot = Enums._BarOrDot.Bar
               ' Switching between bar and dot refills the combo boxes, with the loading panel
               ' shown first.
               ShowLoadingPanel()
               PopulateComboBoxes()
-            Case GetOrientationRadio().Name
+            Case OrientationRadio.Name
               MosaicPlot.BarS.BarOrDot = Enums._BarOrDot.Dot
               ShowLoadingPanel()
               PopulateComboBoxes()
-            Case GetDotRadio().Name
+            Case DotRadio.Name
               MosaicPlot.BarS.Stack = 0
               GetPlotPanel().Enabled = True
-            Case GetLineRadio().Name
+            Case LineRadio.Name
               MosaicPlot.BarS.Stack = 1
               GetPlotPanel().Enabled = True
-            Case GetBarRadio().Name
+            Case BarRadio.Name
               MosaicPlot.BarS.Stack = 2
               ' Stack 2 disables the plot panel. Stack 0 and 1 enable it again.
               GetPlotPanel().Enabled = False
@@ -160,47 +160,47 @@ Namespace ZENDEZO
       If _eventsEnabled Then
         Dim S As String = CType(sender, System.Windows.Forms.ComboBox).Name
         Select Case S
-          Case GetComboBox24().Name
-            MosaicPlot.Legend.VLabColorSource = CType(GetComboBox24(), System.Windows.Forms.ComboBox).SelectedIndex
-          Case GetComboBox4().Name
-            MosaicPlot.Legend.VLabWidthSource = CType(GetComboBox4(), System.Windows.Forms.ComboBox).SelectedIndex
+          Case ComboBox24.Name
+            MosaicPlot.Legend.VLabColorSource = CType(ComboBox24, System.Windows.Forms.ComboBox).SelectedIndex
+          Case ComboBox4.Name
+            MosaicPlot.Legend.VLabWidthSource = CType(ComboBox4, System.Windows.Forms.ComboBox).SelectedIndex
             ' A width source of 0 disables Panel9. Any other index enables it.
             If MosaicPlot.Legend.VLabWidthSource = 0 Then
-              GetPanel9().Enabled = False
+              Panel9.Enabled = False
             Else
-              GetPanel9().Enabled = True
+              Panel9.Enabled = True
             End If
           Case GetComboBox3().Name
             MosaicPlot.Legend.SLabColorSource = CType(GetComboBox3(), System.Windows.Forms.ComboBox).SelectedIndex
-          Case GetEleventhComboBox().Name
-            MosaicPlot.Legend.ActiveOnlyIfMultiGroups = CType(GetEleventhComboBox(), System.Windows.Forms.ComboBox).SelectedIndex
-          Case GetComboBox7().Name
-            MosaicPlot.Legend.EntryDirection = CType(GetComboBox7(), System.Windows.Forms.ComboBox).SelectedIndex
-          Case GetComboBox6().Name
-            MosaicPlot.Legend.NumColumns = CType(GetComboBox6(), System.Windows.Forms.ComboBox).SelectedIndex
+          Case EleventhComboBox.Name
+            MosaicPlot.Legend.ActiveOnlyIfMultiGroups = CType(EleventhComboBox, System.Windows.Forms.ComboBox).SelectedIndex
+          Case ComboBox7.Name
+            MosaicPlot.Legend.EntryDirection = CType(ComboBox7, System.Windows.Forms.ComboBox).SelectedIndex
+          Case ComboBox6.Name
+            MosaicPlot.Legend.NumColumns = CType(ComboBox6, System.Windows.Forms.ComboBox).SelectedIndex
           Case GetComboBox13().Name
             MosaicPlot.Legend.GLabColorSource = CType(GetComboBox13(), System.Windows.Forms.ComboBox).SelectedIndex
-          Case GetComboBox2().Name
-            MosaicPlot.Legend.GLabUseActualSymSize = CType(GetComboBox2(), System.Windows.Forms.ComboBox).SelectedIndex
+          Case ComboBox2.Name
+            MosaicPlot.Legend.GLabUseActualSymSize = CType(ComboBox2, System.Windows.Forms.ComboBox).SelectedIndex
           Case GetComboBox33().Name
             MosaicPlot.Legend.GLabSymDisplayType = CType(GetComboBox33(), System.Windows.Forms.ComboBox).SelectedIndex
-          Case GetComboBox5().Name
-            MosaicPlot.Legend.SLabUseActualSymSize = CType(GetComboBox5(), System.Windows.Forms.ComboBox).SelectedIndex
-          Case GetComboBox42().Name
-            MosaicPlot.Legend.SLabDisplayAsSquares = CType(GetComboBox42(), System.Windows.Forms.ComboBox).SelectedIndex
-          Case GetComboBox1().Name
-            MosaicPlot.Legend.VertSpacingType = CType(GetComboBox1(), System.Windows.Forms.ComboBox).SelectedIndex
-          Case GetGroupComboBox().Name
-            MosaicPlot.DataLabelPosition = CType(GetGroupComboBox(), System.Windows.Forms.ComboBox).SelectedIndex
-          Case GetComboBox22().Name
+          Case ComboBox5.Name
+            MosaicPlot.Legend.SLabUseActualSymSize = CType(ComboBox5, System.Windows.Forms.ComboBox).SelectedIndex
+          Case ComboBox42.Name
+            MosaicPlot.Legend.SLabDisplayAsSquares = CType(ComboBox42, System.Windows.Forms.ComboBox).SelectedIndex
+          Case ComboBox1.Name
+            MosaicPlot.Legend.VertSpacingType = CType(ComboBox1, System.Windows.Forms.ComboBox).SelectedIndex
+          Case GroupComboBox.Name
+            MosaicPlot.DataLabelPosition = CType(GroupComboBox, System.Windows.Forms.ComboBox).SelectedIndex
+          Case ComboBox22.Name
             With MosaicPlot.Axis(0)
-              .LogBaseId = CType(GetComboBox22(), System.Windows.Forms.ComboBox).SelectedIndex
+              .LogBaseId = CType(ComboBox22, System.Windows.Forms.ComboBox).SelectedIndex
             End With
             ' Axis 1 copies the log base from axis 0, so both axes always share it.
             MosaicPlot.Axis(1).LogBaseId = MosaicPlot.Axis(0).LogBaseId
-          Case GetComboBox34().Name
+          Case ComboBox34.Name
             With MosaicPlot.Axis(0)
-              .LogFormat = CType(GetComboBox34(), System.Windows.Forms.ComboBox).SelectedIndex
+              .LogFormat = CType(ComboBox34, System.Windows.Forms.ComboBox).SelectedIndex
             End With
             ' The log format is shared by both axes in the same way.
             MosaicPlot.Axis(1).LogFormat = MosaicPlot.Axis(0).LogFormat

@@ -17,111 +17,111 @@ Partial Public NotInheritable Class MosaicPlotFrm
       ' Cases are compared by Name in order, so if two buttons ever share a name, only the first
       ' case runs.
       Select Case BB.Name
-         Case GetSplitButton30().Name
+         Case SplitButton30.Name
             ' The action code is set before the dialog opens, so it names the element being edited
             ' even if the dialog is cancelled.
             _currentActionCode = 301
-            lineButton = GetSplitButton30()
+            lineButton = SplitButton30
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55254), lineButton, MosaicPlot.Axis(0).Line, MosaicPlot.Axis(0).LineAddEnds, FormKind)
-            SetSplitButton30(CType(lineButton, RenlevoControls.SplitButton))
-         Case GetSplitButton51().Name
+            SplitButton30 = CType(lineButton, RenlevoControls.SplitButton)
+         Case SplitButton51.Name
             _currentActionCode = 302
-            lineButton = GetSplitButton51()
+            lineButton = SplitButton51
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55297), lineButton, MosaicPlot.Axis(1).Line, MosaicPlot.Axis(1).LineAddEnds, FormKind)
-            SetSplitButton51(CType(lineButton, RenlevoControls.SplitButton))
-         Case GetSplitButton52().Name
+            SplitButton51 = CType(lineButton, RenlevoControls.SplitButton)
+         Case SplitButton52.Name
             _currentActionCode = 303
-            lineButton = GetSplitButton52()
+            lineButton = SplitButton52
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55342), lineButton, MosaicPlot.Axis(2).Line, MosaicPlot.Axis(2).LineAddEnds, FormKind)
-            SetSplitButton52(CType(lineButton, RenlevoControls.SplitButton))
-         Case GetSplitButton31().Name
+            SplitButton52 = CType(lineButton, RenlevoControls.SplitButton)
+         Case SplitButton31.Name
             _currentActionCode = 304
-            lineButton = GetSplitButton31()
+            lineButton = SplitButton31
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55383), lineButton, MosaicPlot.Axis(3).Line, MosaicPlot.Axis(3).LineAddEnds, FormKind)
-            SetSplitButton31(CType(lineButton, RenlevoControls.SplitButton))
+            SplitButton31 = CType(lineButton, RenlevoControls.SplitButton)
 
 
          Case GetSplitButton().Name
             _currentActionCode = 573
             lineButton = GetSplitButton()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88694), lineButton, MosaicPlot.BarS.ConnectBetweenMeans.Line, MosaicPlot.BarS.ConnectBetweenMeans.LineAddEnds, FormKind)
-            SetSplitButton(CType(lineButton, RenlevoControls.SplitButton))
+            SplitButton = CType(lineButton, RenlevoControls.SplitButton)
 
-         Case GetSplitButton6().Name
+         Case SplitButton6.Name
             _currentActionCode = 305
-            lineButton = GetSplitButton6()
+            lineButton = SplitButton6
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88771), lineButton, MosaicPlot.Axis(0).GridMajor.Line, MosaicPlot.Axis(0).GridMajor.LineAddEnds, FormKind)
-            SetSplitButton6(CType(lineButton, RenlevoControls.SplitButton))
+            SplitButton6 = CType(lineButton, RenlevoControls.SplitButton)
             ' Axis 1 takes a clone of axis 0's major grid line, so both axes draw alike. This must
             ' follow the dialog so the edited style is what gets copied.
             MosaicPlot.Axis(1).GridMajor.Line = CType(MosaicPlot.Axis(0).GridMajor.Line.Clone, LegendStructures.LineGroupsStructure)
 
-         Case GetSplitButton5().Name
+         Case SplitButton5.Name
             _currentActionCode = 306
-            lineButton = GetSplitButton5()
+            lineButton = SplitButton5
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88852), lineButton, MosaicPlot.Axis(0).GridMinor.Line, MosaicPlot.Axis(0).GridMinor.LineAddEnds, FormKind)
-            SetSplitButton5(CType(lineButton, RenlevoControls.SplitButton))
+            SplitButton5 = CType(lineButton, RenlevoControls.SplitButton)
             MosaicPlot.Axis(1).GridMinor.Line = CType(MosaicPlot.Axis(0).GridMinor.Line.Clone, LegendStructures.LineGroupsStructure)
 
-         Case GetSplitButton2().Name
+         Case SplitButton2.Name
             _currentActionCode = 307
-            lineButton = GetSplitButton2()
+            lineButton = SplitButton2
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88933), lineButton, MosaicPlot.Axis(3).GridMajor.Line, MosaicPlot.Axis(3).GridMajor.LineAddEnds, FormKind)
-            SetSplitButton2(CType(lineButton, RenlevoControls.SplitButton))
+            SplitButton2 = CType(lineButton, RenlevoControls.SplitButton)
             ' Axis 2 follows axis 3 in the same way. This pairing is separate from the 0/1 pair
             ' above.
             MosaicPlot.Axis(2).GridMajor.Line = CType(MosaicPlot.Axis(3).GridMajor.Line.Clone, LegendStructures.LineGroupsStructure)
 
-         Case GetSplitButton13().Name
+         Case SplitButton13.Name
             _currentActionCode = 308
-            lineButton = GetSplitButton13()
+            lineButton = SplitButton13
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88990), lineButton, MosaicPlot.Axis(3).GridMinor.Line, MosaicPlot.Axis(3).GridMinor.LineAddEnds, FormKind)
-            SetSplitButton1(CType(lineButton, RenlevoControls.SplitButton))
+            SplitButton1 = CType(lineButton, RenlevoControls.SplitButton)
             MosaicPlot.Axis(2).GridMinor.Line = CType(MosaicPlot.Axis(3).GridMinor.Line.Clone, LegendStructures.LineGroupsStructure)
 
 
-         Case GetColourSplitButton().Name
+         Case ColourSplitButton.Name
             _currentActionCode = 333
-            lineButton = GetColourSplitButton()
+            lineButton = ColourSplitButton
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89075), lineButton, MosaicPlot.BarExtendLine.Line, MosaicPlot.BarExtendLine.LineAddEnds, FormKind)
-            SetColourSplitButton(CType(lineButton, RenlevoControls.SplitButton))
+            ColourSplitButton = CType(lineButton, RenlevoControls.SplitButton)
 
-         Case GetSplitButton8().Name
+         Case SplitButton8.Name
             _currentActionCode = 309
-            lineButton = GetSplitButton8()
+            lineButton = SplitButton8
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89132), lineButton, MosaicPlot.GridLine1(1).Line, MosaicPlot.GridLine1(1).LineAddEnds, FormKind)
-            SetSplitButton8(CType(lineButton, RenlevoControls.SplitButton))
+            SplitButton8 = CType(lineButton, RenlevoControls.SplitButton)
 
-         Case GetSplitButton7().Name
+         Case SplitButton7.Name
             _currentActionCode = 310
-            lineButton = GetSplitButton7()
+            lineButton = SplitButton7
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89211), lineButton, MosaicPlot.GridLine2(1).Line, MosaicPlot.GridLine2(1).LineAddEnds, FormKind)
-            SetSplitButton7(CType(lineButton, RenlevoControls.SplitButton))
+            SplitButton7 = CType(lineButton, RenlevoControls.SplitButton)
 
-         Case GetSplitButton4().Name
+         Case SplitButton4.Name
             _currentActionCode = 311
-            lineButton = GetSplitButton4()
+            lineButton = SplitButton4
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89132), lineButton, MosaicPlot.GridLine1(0).Line, MosaicPlot.GridLine1(0).LineAddEnds, FormKind)
-            SetSplitButton4(CType(lineButton, RenlevoControls.SplitButton))
+            SplitButton4 = CType(lineButton, RenlevoControls.SplitButton)
 
-         Case GetSplitButton3().Name
+         Case SplitButton3.Name
             _currentActionCode = 312
-            lineButton = GetSplitButton3()
+            lineButton = SplitButton3
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89290), lineButton, MosaicPlot.GridLine2(0).Line, MosaicPlot.GridLine2(0).LineAddEnds, FormKind)
-            SetSplitButton3(CType(lineButton, RenlevoControls.SplitButton))
+            SplitButton3 = CType(lineButton, RenlevoControls.SplitButton)
 
 
-         Case GetSplitButton9().Name
+         Case SplitButton9.Name
             _currentActionCode = 329
-            lineButton = GetSplitButton9()
+            lineButton = SplitButton9
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55907), lineButton, MosaicPlot.PD.BackgroundFrame, MosaicPlot.PD.BackgroundFrameAddEnds, FormKind)
-            SetSplitButton9(CType(lineButton, RenlevoControls.SplitButton))
+            SplitButton9 = CType(lineButton, RenlevoControls.SplitButton)
 
-         Case GetSplitButton1().Name
+         Case SplitButton1.Name
             _currentActionCode = 319
-            lineButton = GetSplitButton1()
+            lineButton = SplitButton1
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55964), lineButton, MosaicPlot.Legend.Frame, MosaicPlot.Legend.FrameAddEnds, FormKind)
-            SetSplitButton13(CType(lineButton, RenlevoControls.SplitButton))
+            SplitButton13 = CType(lineButton, RenlevoControls.SplitButton)
 
          Case GetSplitButton12().Name
             ' The list is zero-based and MosaicPlot.Line is used one-based: the third entry, index
@@ -132,7 +132,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
             ' The caption puts the group number between two text pieces, so group 3 shows its
             ' number in the dialog title.
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(56013) & vIndex.ToString & StringTable.ReadString(55239), lineButton, MosaicPlot.Line(vIndex).Line, MosaicPlot.Line(vIndex).LineAddEnds, FormKind)
-            SetSplitButton12(CType(lineButton, RenlevoControls.SplitButton))
+            SplitButton12 = CType(lineButton, RenlevoControls.SplitButton)
 
 
       End Select
@@ -161,15 +161,15 @@ Partial Public NotInheritable Class MosaicPlotFrm
          Case GetSplitButton10().Name
             fillButton = GetSplitButton10()
             PlotRenderer3.UpdateSplitButtonImage(1, vIndex, fillButton, MosaicPlot.PD.BackgroundFill)
-            SetSplitButton10(fillButton)
+            SplitButton10 = fillButton
          Case GetSplitButton11().Name
             fillButton = GetSplitButton11()
             PlotRenderer3.UpdateSplitButtonImage(1, vIndex, fillButton, MosaicPlot.PD.InteriorFill)
-            SetSplitButton11(fillButton)
+            SplitButton11 = fillButton
          Case GetSplitButton22().Name
             fillButton = GetSplitButton22()
             PlotRenderer3.UpdateSplitButtonImage(1, vIndex, fillButton, MosaicPlot.Legend.Fill)
-            SetSplitButton22(fillButton)
+            SplitButton22 = fillButton
       End Select
       RequestPlot()
 
@@ -186,17 +186,17 @@ Partial Public NotInheritable Class MosaicPlotFrm
             _currentActionCode = 44
             fillButton = GetSplitButton10()
             PlotRenderer3.EditFill(fillButton, MosaicPlot.PD.BackgroundFill, FormKind)
-            SetSplitButton10(CType(fillButton, RenlevoControls.SplitButton))
+            SplitButton10 = CType(fillButton, RenlevoControls.SplitButton)
          Case GetSplitButton11().Name
             _currentActionCode = 45
             fillButton = GetSplitButton11()
             PlotRenderer3.EditFill(fillButton, MosaicPlot.PD.InteriorFill, FormKind)
-            SetSplitButton11(CType(fillButton, RenlevoControls.SplitButton))
+            SplitButton11 = CType(fillButton, RenlevoControls.SplitButton)
          Case GetSplitButton22().Name
             _currentActionCode = 43
             fillButton = GetSplitButton22()
             PlotRenderer3.EditFill(fillButton, MosaicPlot.Legend.Fill, FormKind)
-            SetSplitButton22(CType(fillButton, RenlevoControls.SplitButton))
+            SplitButton22 = CType(fillButton, RenlevoControls.SplitButton)
       End Select
       RequestPlot()
    End Sub

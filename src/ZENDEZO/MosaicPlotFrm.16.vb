@@ -25,39 +25,39 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 GetPanel4().Enabled = True
             End If
             If (.CustomFont = 0) Then
-                GetCheckBox54().Checked = False
+                CheckBox54.Checked = False
             Else
-                GetCheckBox54().Checked = True
+                CheckBox54.Checked = True
             End If
             If (.CustomLabel = 0) Then
-                GetCheckBox53().Checked = False
+                CheckBox53.Checked = False
             Else
-                GetCheckBox53().Checked = True
+                CheckBox53.Checked = True
             End If
             If (.CustomLayout = 0) Then
-                GetCheckBox55().Checked = False
+                CheckBox55.Checked = False
             Else
-                GetCheckBox55().Checked = True
+                CheckBox55.Checked = True
             End If
             If (.CustomTitle = 0) Then
-                GetCheckBox13().Checked = False
+                CheckBox13.Checked = False
             Else
-                GetCheckBox13().Checked = True
+                CheckBox13.Checked = True
             End If
             If (.CustomSize = 0) Then
-                GetCheckBox12().Checked = False
+                CheckBox12.Checked = False
             Else
-                GetCheckBox12().Checked = True
+                CheckBox12.Checked = True
             End If
             If (.NewColumn = 0) Then
-                GetCheckBox3().Checked = False
+                CheckBox3.Checked = False
             Else
-                GetCheckBox3().Checked = True
+                CheckBox3.Checked = True
             End If
             If (.ShowVertSpace = 0) Then
-                GetCheckBox6().Checked = False
+                CheckBox6.Checked = False
             Else
-                GetCheckBox6().Checked = True
+                CheckBox6.Checked = True
             End If
             GetTextBox46().Text = .TxT.Text
             GetTextBox1().Text = .Title.Text
@@ -89,7 +89,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
             ' The button is fetched, redrawn with the line style preview, and stored back,
             ' matching the Get/Set pattern used for other controls.
             PlotRenderer3.DrawLinePreview(0, lineButton, .Line)
-            SetSplitButton12(lineButton)
+            SplitButton12 = lineButton
         End With
         LoadLegendItems(MosaicPlot.NumLines - 1)
         DisableOptionsPanel()
@@ -136,39 +136,39 @@ Partial Public NotInheritable Class MosaicPlotFrm
                     GetControlsPanel().Enabled = True
                 End If
                 If (.CustomFont = 0) Then
-                    GetFillCheckBox().Checked = False
+                    FillCheckBox.Checked = False
                 Else
-                    GetFillCheckBox().Checked = True
+                    FillCheckBox.Checked = True
                 End If
                 If (.CustomLayout = 0) Then
-                    GetBorderCheckBox().Checked = False
+                    BorderCheckBox.Checked = False
                 Else
-                    GetBorderCheckBox().Checked = True
+                    BorderCheckBox.Checked = True
                 End If
                 If (.CustomTitle = 0) Then
-                    GetSmoothCheckBox().Checked = False
+                    SmoothCheckBox.Checked = False
                 Else
-                    GetSmoothCheckBox().Checked = True
+                    SmoothCheckBox.Checked = True
                 End If
                 If (.CustomWidth = 0) Then
-                    GetShadeCheckBox().Checked = False
+                    ShadeCheckBox.Checked = False
                 Else
-                    GetShadeCheckBox().Checked = True
+                    ShadeCheckBox.Checked = True
                 End If
                 If (.CustomLength = 0) Then
-                    GetNormalizeCheckBox().Checked = False
+                    NormalizeCheckBox.Checked = False
                 Else
-                    GetNormalizeCheckBox().Checked = True
+                    NormalizeCheckBox.Checked = True
                 End If
                 If (.NewColumn = 0) Then
-                    GetLabelCheckBox().Checked = False
+                    LabelCheckBox.Checked = False
                 Else
-                    GetLabelCheckBox().Checked = True
+                    LabelCheckBox.Checked = True
                 End If
                 If (.ShowVertSpace = 0) Then
-                    GetOutlineCheckBox().Checked = False
+                    OutlineCheckBox.Checked = False
                 Else
-                    GetOutlineCheckBox().Checked = True
+                    OutlineCheckBox.Checked = True
                 End If
                 GetMinValueTextBox().Text = .TxT.Text
                 GetTitleTextBox().Text = .Title.Text
@@ -196,24 +196,24 @@ Partial Public NotInheritable Class MosaicPlotFrm
                     GetStatusPanel().Enabled = True
                 End If
                 If (.CustomFont = 0) Then
-                    GetCheckBox26().Checked = False
+                    CheckBox26.Checked = False
                 Else
-                    GetCheckBox26().Checked = True
+                    CheckBox26.Checked = True
                 End If
                 If (.CustomLayout = 0) Then
-                    GetCheckBox24().Checked = False
+                    CheckBox24.Checked = False
                 Else
-                    GetCheckBox24().Checked = True
+                    CheckBox24.Checked = True
                 End If
                 If (.CustomTitle = 0) Then
-                    GetCheckBox63().Checked = False
+                    CheckBox63.Checked = False
                 Else
-                    GetCheckBox63().Checked = True
+                    CheckBox63.Checked = True
                 End If
                 If (.CustomSize = 0) Then
-                    GetCheckBox182().Checked = False
+                    CheckBox182.Checked = False
                 Else
-                    GetCheckBox182().Checked = True
+                    CheckBox182.Checked = True
                 End If
                 GetTextBox20().Text = .TxT.Text
                 GetTextBox4().Text = .Title.Text
@@ -226,14 +226,14 @@ Partial Public NotInheritable Class MosaicPlotFrm
                     GetSpinBox14().Value = .SymbolSize
                 End If
                 If (.NewColumn = 0) Then
-                    GetCheckBox10().Checked = False
+                    CheckBox10.Checked = False
                 Else
-                    GetCheckBox10().Checked = True
+                    CheckBox10.Checked = True
                 End If
                 If (.ShowVertSpace = 0) Then
-                    GetCheckBox8().Checked = False
+                    CheckBox8.Checked = False
                 Else
-                    GetCheckBox8().Checked = True
+                    CheckBox8.Checked = True
                 End If
                 GetOpacitySpinBox().Value = .VerticalSpace
                 ' Legend symbols are rebuilt only while _isInitialized is False. The plot is
@@ -275,7 +275,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
         pPD = CType(e.Argument(1), MosaicPlotting.MosaicInStructure).Clone
         Dim worker As BackgroundWorker = GetWorker()
         MosaicPlotting.DispatchByFactorCount(pPD, pPF, worker)
-        SetWorker(worker)
+        Worker = worker
     End Sub
 
 
@@ -295,7 +295,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                     Metafilename = InStructure.SPL.MetaFileName
                     Dim preview As PictureBox = GetPictureBox()
                     ChartHelpers.LoadImageFile(Metafilename, preview)
-                    SetPictureBox(CType(preview, PictureBoxNC))
+                    PictureBox = CType(preview, PictureBoxNC)
                 End If
             End If
             _controlCount = _controlCount + 1
@@ -319,16 +319,16 @@ Partial Public NotInheritable Class MosaicPlotFrm
     Private Sub PopulateComboBoxes()
         Dim comboBox As ComboBoxNC = GetComboBox33()
         Me.BindComboBoxIndex(comboBox, StringTable.ReadString(247301), MosaicPlot.Legend.GLabSymDisplayType)
-        SetComboBox34(comboBox)
+        ComboBox34 = comboBox
         ' The two color-source lists are bound only for the Bar style. In other styles they keep
         ' whatever they already held.
         If (MosaicPlot.BarS.BarOrDot = Enums._BarOrDot.Bar) Then
             comboBox = GetComboBox13()
             Me.BindComboBoxIndex(comboBox, StringTable.ReadString(247360), MosaicPlot.Legend.GLabColorSource)
-            SetComboBox12(comboBox)
+            ComboBox12 = comboBox
             comboBox = GetComboBox3()
             Me.BindComboBoxIndex(comboBox, StringTable.ReadString(89485), MosaicPlot.Legend.SLabColorSource)
-            SetComboBox33(comboBox)
+            ComboBox33 = comboBox
         End If
 	End Sub
 

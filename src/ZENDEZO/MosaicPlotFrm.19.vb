@@ -8,11 +8,11 @@ Partial Public NotInheritable Class MosaicPlotFrm
 
         ' The left edges are aligned before the panel is hidden, so it reappears over the chart
         ' panel.
-        GetLegendPanel2().Left = GetChartPanel().Left
-        GetTitleUnderline().LabelText = StringTable.GetString(246263)
+        LegendPanel2.Left = ChartPanel.Left
+        TitleUnderline.LabelText = StringTable.GetString(246263)
 
-        GetLegendPanel2().Visible = False
-        GetChartPanel().Visible = True
+        LegendPanel2.Visible = False
+        ChartPanel.Visible = True
 
 
     End Sub
@@ -28,46 +28,46 @@ Partial Public NotInheritable Class MosaicPlotFrm
         End Select
 
         If MosaicPlot.NumFactors = 1 Then
-            GetXAxisLabel2().Visible = False
+            XAxisLabel2.Visible = False
             GetColumnSpinBox().Visible = False
-            GetAxisCheckBox().Visible = False
-            GetHelpButton2().Visible = False
+            AxisCheckBox.Visible = False
+            HelpButton2.Visible = False
 
-            Dim H As RenlevoControls.PanelNC = GetSidePanel()
+            Dim H As RenlevoControls.PanelNC = SidePanel
             ' The height is reduced from its current value, so each one-factor call subtracts the
             ' hidden spin box height plus ImageFactory.[Get](10) again.
             H.Height = H.Height - (GetScaleSpinBox().Height + ImageFactory.[Get](10))
             GetResetButton2().Visible = False
             GetSplitButton().Visible = True
-            GetTitleLabel2().Visible = False
+            TitleLabel2.Visible = False
             GetScaleSpinBox().Visible = False
-            GetLegendPanel().Visible = False
+            LegendPanel.Visible = False
         Else
-            GetXAxisLabel2().Visible = True
+            XAxisLabel2.Visible = True
             GetColumnSpinBox().Visible = True
-            GetAxisCheckBox().Visible = True
-            GetHelpButton2().Visible = True
+            AxisCheckBox.Visible = True
+            HelpButton2.Visible = True
             GetResetButton2().Visible = True
             GetSplitButton().Visible = False
             ' In the two-factor layout, the reset button takes the place of the hidden split
             ' button.
             GetResetButton2().Left = GetSplitButton().Left
-            GetTitleLabel2().Visible = True
+            TitleLabel2.Visible = True
             GetScaleSpinBox().Visible = True
-            GetLegendPanel().Visible = True
-            GetBarRadio().Visible = True
+            LegendPanel.Visible = True
+            BarRadio.Visible = True
         End If
 
         ' This runs after the factor branch, so PlotKind.Second hides these panels for either
         ' factor count.
         If MosaicPlot.PlotType = BarChartRenderer.PlotKind.Second Then
-            GetHeaderPanel().Visible = False
-            GetInputPanel().Visible = False
-            GetGridCheckBox().Visible = False
-            GetPlotButton().Visible = False
-            GetOptionsPanel().Visible = False
-            GetDataPanel().Visible = False
-            GetToolbarPanel2().Visible = False
+            HeaderPanel.Visible = False
+            InputPanel.Visible = False
+            GridCheckBox.Visible = False
+            PlotButton.Visible = False
+            OptionsPanel.Visible = False
+            DataPanel.Visible = False
+            ToolbarPanel2.Visible = False
         End If
 
         ' Captions depend on NumFactors, so they are set only after it is fixed above.
@@ -98,7 +98,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
         End Select
 
         Text = _axisTitleTop & StringTable.GetString(247700)
-        GetResetMenuItem().Text = _axisTitleTop & StringTable.GetString(83085)
+        ResetMenuItem.Text = _axisTitleTop & StringTable.GetString(83085)
 
     End Sub
 
@@ -158,15 +158,15 @@ Partial Public NotInheritable Class MosaicPlotFrm
         ' Only _plotStage and _columnIndex drive buttons here. Example: Axis(0).GridMajor active
         ' with Axis(1).Scale = 2 leaves Button52 disabled.
         If _plotStage = 0 Then
-            GetButton52().Enabled = False
+            Button52.Enabled = False
         Else
-            GetButton52().Enabled = True
+            Button52.Enabled = True
         End If
 
         If _columnIndex = 0 Then
-            GetButton382().Enabled = False
+            Button382.Enabled = False
         Else
-            GetButton382().Enabled = True
+            Button382.Enabled = True
         End If
 
 

@@ -196,19 +196,19 @@ Partial Public NotInheritable Class MosaicPlotFrm
 				Select Case MosaicPlot.Axis(1).Scale
 					Case 1
 
-						GetPanel64().Enabled = False
+						Panel64.Enabled = False
 
-						GetButton56().Enabled = True
+						Button56.Enabled = True
 
-						GetButton68().Enabled = True
+						Button68.Enabled = True
 
 
 					Case 2
-						GetPanel64().Enabled = True
+						Panel64.Enabled = True
 
-						GetButton56().Enabled = False
+						Button56.Enabled = False
 
-						GetButton68().Enabled = False
+						Button68.Enabled = False
 
 				End Select
 		End Select
@@ -346,21 +346,21 @@ Partial Public NotInheritable Class MosaicPlotFrm
 	End Sub
 
 	Private Sub ArrangeControls()
-		For Each page As TabPage In get_MainTabControl().TabPages
+		For Each page As TabPage In MainTabControl.TabPages
 			For Each pageControl As Control In page.Controls
-				get_BlueBorderPanelSecondary().Controls.Add(pageControl)
+				BlueBorderPanelSecondary.Controls.Add(pageControl)
 			Next
 		Next
-		For Each panelControl As Control In get_NcPanelPrimary().Controls
+		For Each panelControl As Control In NcPanelPrimary.Controls
 			If TypeOf panelControl Is ButtonOrange Then
 				' Counts the orange buttons, each of which selects its page on MouseDown.
 				_pageIndex += 1
 				AddHandler panelControl.MouseDown, AddressOf Me.SelectButton
 			End If
 		Next panelControl
-		GetHelpButton().Text = _axisTitleBottom
+		HelpButton.Text = _axisTitleBottom
 		' A synthetic left click selects the help button's page when the window opens.
-		SelectButton(GetHelpButton(), New MouseEventArgs(System.Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
+		SelectButton(HelpButton, New MouseEventArgs(System.Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
 	End Sub
 
 

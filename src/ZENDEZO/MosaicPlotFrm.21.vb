@@ -76,7 +76,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
     Private Sub HideExtraTab()
         _activeTabPage = GetTabControl().TabPages(3)
         ' Collection keys must be unique, so a second call throws. Needs at least four tab pages.
-        _extraItems.Add(_activeTabPage, GetTabPage12().Name)
+        _extraItems.Add(_activeTabPage, tabPage12.Name)
         ' After removal, index 3 points at the next page, so a later call would move a different
         ' tab.
         GetTabControl().Controls.Remove(_activeTabPage)
@@ -131,7 +131,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                             If Not (ctrl Is _selectedTabButton) And ctrl.Visible Then
                                 If TypeOf ctrl Is ButtonOrange Then
                                     If ctrl.Bottom <= _selectedTabButton.Top And _
-                                       ctrl.Bottom >= (_selectedTabButton.Top - GetCenterLine().Height) Then
+                                       ctrl.Bottom >= (_selectedTabButton.Top - CenterLine.Height) Then
                                         SelectButton(ctrl, New System.Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
                                         Dim mtmp10 As Boolean = ctrl.Focus()
                                         Exit For
@@ -145,7 +145,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                             If Not (ctrl Is _selectedTabButton) And ctrl.Visible Then
                                 If TypeOf ctrl Is ButtonOrange Then
                                     If ctrl.Top >= _selectedTabButton.Bottom And _
-                                       ctrl.Top <= (_selectedTabButton.Bottom + GetCenterLine().Height) Then
+                                       ctrl.Top <= (_selectedTabButton.Bottom + CenterLine.Height) Then
                                         SelectButton(ctrl, New System.Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
                                         Dim m10 As Boolean = ctrl.Focus()
                                         Exit For
@@ -205,8 +205,8 @@ Partial Public NotInheritable Class MosaicPlotFrm
             ' The helper treats PlotWidth 0 as the unlocked state.
             Dim isUnlocked As Boolean = (GlobalSettings.PlotWidth = 0)
             Dim toggleButton As Button = GetFirstButton()
-            Dim curvedPanel As Panel = GetCurvedPanel()
-            Dim fifthPanel As Panel = GetFifthPanel()
+            Dim curvedPanel As Panel = CurvedPanel
+            Dim fifthPanel As Panel = FifthPanel
             Dim splitter As SplitContainer = GetSplitContainer()
             Call ChartHelpers.TogglePanelCollapse( _
                                                   isUnlocked, _
@@ -215,9 +215,9 @@ Partial Public NotInheritable Class MosaicPlotFrm
                                                   fifthPanel, _
                                                   splitter)
             ' All four controls are written back, and each cast must hold for its setter.
-            SetSplitContainer(splitter)
-            SetFifthPanel(CType(fifthPanel, PanelNC))
-            SetCurvedPanel(CType(curvedPanel, PanelCurvedNC))
+            SplitContainer = splitter
+            FifthPanel = CType(fifthPanel, PanelNC)
+            CurvedPanel = CType(curvedPanel, PanelCurvedNC)
             SetFirstButton(CType(toggleButton, ButtonNC))
         End If
 
@@ -253,7 +253,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
     End Sub
 
     Private Sub OnDefaultButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Call GetSecondButton().PerformClick()
+        Call SecondButton.PerformClick()
     End Sub
 #End Region
 
@@ -262,10 +262,10 @@ Partial Public NotInheritable Class MosaicPlotFrm
     Private Sub OnPictureCheckChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' Ignores check changes while _eventsEnabled is False.
         If _eventsEnabled Then
-            Dim chkBox As Boolean = GetSecondCheckBox().Checked
+            Dim chkBox As Boolean = SecondCheckBox.Checked
             Dim displayPicture As PictureBox = GetPictureBox()
             Call ChartHelpers.ApplyPictureDisplayMode(chkBox, displayPicture, 0)
-            SetPictureBox(CType(displayPicture, PictureBoxNC))
+            PictureBox = CType(displayPicture, PictureBoxNC)
         End If
     End Sub
 #End Region
@@ -286,9 +286,9 @@ Partial Public NotInheritable Class MosaicPlotFrm
         ' both unchanged.
         Select Case InStructure.SPL.GraphicsInitType
             Case Utilities.GraphicInitType.CRT, Utilities.GraphicInitType.TXT
-                GlobalSettings.IsPrinting = GetSelectCheckBox().Checked
+                GlobalSettings.IsPrinting = SelectCheckBox.Checked
             Case Utilities.GraphicInitType.SPR
-                GlobalSettings.IsSaved = GetSelectCheckBox().Checked
+                GlobalSettings.IsSaved = SelectCheckBox.Checked
         End Select
     End Sub
 

@@ -2,7 +2,6 @@ Namespace ZENDEZO
 Partial Class MosaicPlotFrm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents _tsm22 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _tsm23 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _tsm24 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _tsm25 As System.Windows.Forms.ToolStripMenuItem
@@ -13,16 +12,7 @@ Partial Class MosaicPlotFrm
     Friend WithEvents _tsm210 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _tsm211 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _spinLegendMarginLeft As RenlevoControls.SpinBoxNC
-    Friend WithEvents _label167 As RenlevoControls.LabelNC
     Friend WithEvents _spinNumGrp1s As RenlevoControls.SpinBoxNC
-    Friend WithEvents _label169 As RenlevoControls.LabelNC
-    Friend WithEvents _panel8 As RenlevoControls.PanelNC
-    Friend WithEvents _headingUnderline51 As RenlevoControls.HeadingUnderline
-    Friend WithEvents _tabControlNc1 As RenlevoControls.TabControlNC
-    Friend WithEvents _tabPage4 As System.Windows.Forms.TabPage
-    Friend WithEvents _tabPage8 As System.Windows.Forms.TabPage
-    Friend WithEvents _panelNc1 As RenlevoControls.PanelNC
-    Friend WithEvents _panelNc111 As RenlevoControls.PanelNC
     Friend WithEvents _radio5 As RenlevoControls.RadioButtonNC
     Friend WithEvents _radio14 As RenlevoControls.RadioButtonNC
     Friend WithEvents _radio9 As RenlevoControls.RadioButtonNC
@@ -44,10 +34,7 @@ Partial Class MosaicPlotFrm
     Friend WithEvents _radio10 As RenlevoControls.RadioButtonNC
     Friend WithEvents _radio7 As RenlevoControls.RadioButtonNC
     Friend WithEvents _radio6 As RenlevoControls.RadioButtonNC
-    Friend WithEvents _rectangleShape1 As Microsoft.VisualBasic.PowerPacks.RectangleShape
-    Friend WithEvents _panelNc115 As RenlevoControls.PanelNC
     Friend WithEvents _spinGLabelSymbolSizeI As RenlevoControls.SpinBoxNC
     Friend WithEvents _btnGLabelFontI As RenlevoControls.ButtonNC
-    Friend WithEvents _panelNc120 As RenlevoControls.PanelNC
 End Class
 End Namespace

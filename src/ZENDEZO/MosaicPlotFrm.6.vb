@@ -28,15 +28,15 @@ Partial Public NotInheritable Class MosaicPlotFrm
 
         ' This button is shown only under a Test license.
         buttonNc1.Visible = Reporting.GlobalSettings.CurrentProjectInfo.LicenseKind = Reporting.Licensing.myLicense.Test
-        GetTabControl.TabPages.Remove(GetTabPage15)
-        GetTabControl.TabPages.Remove(GetTabPage26)
+        GetTabControl.TabPages.Remove(tabPage15)
+        GetTabControl.TabPages.Remove(TabPage26)
 
         Reporting.RangeSolver.ShowWaitCursor()
-        GetSecondCheckBox.Checked = Reporting.GlobalSettings.ShowLegend
+        SecondCheckBox.Checked = Reporting.GlobalSettings.ShowLegend
 
         Reporting.ChartHelpers.ApplyPictureDisplayMode(Reporting.GlobalSettings.ShowLegend, GetPictureBox, 0)
 
-        Reporting.CurveFitting.AddVideoMenuItems(GetChartPanel3, GetOrangeButton, GetHelpMenuItem)
+        Reporting.CurveFitting.AddVideoMenuItems(ChartPanel3, OrangeButton, HelpMenuItem)
 
         ApplyFormTypeLayout()
 
@@ -76,8 +76,8 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 InStructure.InString = MosaicPlot.Popup()
             End If
             MosaicPlot.CheckandConvertVersion(FormKind, InStructure.InString)
-            GetButtonOrange2.Visible = False
-            GetLeftLine.Visible = False
+            ButtonOrange2.Visible = False
+            LeftLine.Visible = False
             GetFirstButton.Text = Reporting.StringTable.ReadString(47361)
         End Select
 

@@ -8,15 +8,10 @@ Partial Public NotInheritable Class MosaicPlotFrm
     ''' Assigning a new instance to a field moves its handlers to that instance, and setting it to
     ''' Nothing detaches them.
     ''' </summary>
-    Friend WithEvents _listBoxDrawOrder As RenlevoControls.ListBoxNC
-    Friend WithEvents _label111 As RenlevoControls.LabelNC
-    Friend WithEvents _headingLine4 As RenlevoControls.HeadingLine
     ''' <summary>
     ''' PowerPacks line and shape controls draw only inside a ShapeContainer, so this must stay
     ''' their parent.
     ''' </summary>
-    Friend WithEvents _shapeContainer2 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
-    Friend WithEvents _label108 As RenlevoControls.LabelNC
     Friend WithEvents _comboYAxisMax As RenlevoControls.ComboBoxNC
     Friend WithEvents _comboYAxisMin As RenlevoControls.ComboBoxNC
     Friend WithEvents _comboXLineMax As RenlevoControls.ComboBoxNC
@@ -27,40 +22,18 @@ Partial Public NotInheritable Class MosaicPlotFrm
     Friend WithEvents _comboYCrossesXRight As RenlevoControls.ComboBoxNC
     Friend WithEvents _comboXCrossesYTop As RenlevoControls.ComboBoxNC
     Friend WithEvents _comboXCrossesYBottom As RenlevoControls.ComboBoxNC
-    Friend WithEvents _labelNc23 As RenlevoControls.LabelNC
-    Friend WithEvents _labelNc22 As RenlevoControls.LabelNC
-    Friend WithEvents _labelNc24 As RenlevoControls.LabelNC
-    Friend WithEvents _labelNc27 As RenlevoControls.LabelNC
-    Friend WithEvents _labelNc25 As RenlevoControls.LabelNC
-    Friend WithEvents _headingUnderline6 As RenlevoControls.HeadingUnderline
-    Friend WithEvents _panelNc70 As RenlevoControls.PanelNC
-    Friend WithEvents _headingUnderline30 As RenlevoControls.HeadingUnderline
-    Friend WithEvents _panelNc80 As RenlevoControls.PanelNC
-    Friend WithEvents _labelNc33 As RenlevoControls.LabelNC
     Friend WithEvents _checkInteriorFill As RenlevoControls.CheckBoxNC
-    Friend WithEvents _splitContainer3 As System.Windows.Forms.SplitContainer
-    Friend WithEvents _panelBlueBorder4 As RenlevoControls.PanelBlueBorder
-    Friend WithEvents _panelNc104 As RenlevoControls.PanelNC
-    Friend WithEvents _picBox As RenlevoControls.PictureBoxNC
     Friend WithEvents _panelPicBox As RenlevoControls.PanelNC
     Friend WithEvents _checkExActualSize As RenlevoControls.CheckBoxNC
     Friend WithEvents _panelCurvedExHide As RenlevoControls.PanelCurvedNC
     Friend WithEvents _btnExHide As RenlevoControls.ButtonNC
-    Friend WithEvents _panelNc108 As RenlevoControls.PanelNC
-    Friend WithEvents _panelBlueBorder6 As RenlevoControls.PanelBlueBorder
-    Friend WithEvents _panelNc105 As RenlevoControls.PanelNC
     ''' <summary>
     ''' DoWork runs on a thread-pool thread, so these controls may be touched only from
     ''' ProgressChanged or RunWorkerCompleted, which return to the starting UI thread.
     ''' </summary>
-    Friend WithEvents _thread1 As System.ComponentModel.BackgroundWorker
     Friend WithEvents _btnDetach As RenlevoControls.ButtonNC
-    Friend WithEvents _labelNc61 As RenlevoControls.LabelNC
     Friend WithEvents _dropDownLegendShowGroups As RenlevoControls.ComboBoxNC
-    Friend WithEvents _panelNc110 As RenlevoControls.PanelNC
     Friend WithEvents _richTextBoxNotes As System.Windows.Forms.RichTextBox
-    Friend WithEvents _panelNc112 As RenlevoControls.PanelNC
-    Friend WithEvents _menuStrip1 As System.Windows.Forms.MenuStrip
     ''' <summary>
     ''' Unlike the Friend fields above, this is Private, so only code inside this class can reach
     ''' the File menu item.
