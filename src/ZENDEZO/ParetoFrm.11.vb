@@ -16,32 +16,32 @@ Partial Public Class ParetoFrm
         Dim AxisNum As Integer
 
         Select Case ActiveSB.Name
-            Case GetSplitButton1().Name
+            Case SplitButton1.Name
                 CurrentStep = 301
                 Dim MainAxisLineButton As Button
-                MainAxisLineButton = GetSplitButton1()
+                MainAxisLineButton = SplitButton1
                 ' The dialog gets both the button and the chart's line structure. The button is
                 ' then passed back through its setter so its updated image is stored on the form.
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55254), MainAxisLineButton, _barChart.Axis(0).Line, _barChart.Axis(0).LineAddEnds, CInt(FormKind))
-                SetSplitButton12(CType(MainAxisLineButton, SplitButton))
-            Case GetSplitButton10().Name
+                SplitButton12 = CType(MainAxisLineButton, SplitButton)
+            Case SplitButton10.Name
                 CurrentStep = 302
                 Dim CrossAxisLineButton As Button
-                CrossAxisLineButton = GetSplitButton10()
+                CrossAxisLineButton = SplitButton10
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55297), CrossAxisLineButton, _barChart.Axis(1).Line, _barChart.Axis(1).LineAddEnds, CInt(FormKind))
-                SetSplitButton10(CType(CrossAxisLineButton, SplitButton))
-            Case GetSplitButton11().Name
+                SplitButton10 = CType(CrossAxisLineButton, SplitButton)
+            Case SplitButton11.Name
                 CurrentStep = 303
                 Dim RelAxisLineButton As Button
-                RelAxisLineButton = GetSplitButton11()
+                RelAxisLineButton = SplitButton11
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55342), RelAxisLineButton, _barChart.Axis(2).Line, _barChart.Axis(2).LineAddEnds, CInt(FormKind))
-                SetSplitButton11(CType(RelAxisLineButton, SplitButton))
-            Case GetSplitButton2().Name
+                SplitButton11 = CType(RelAxisLineButton, SplitButton)
+            Case SplitButton2.Name
                 CurrentStep = 304
                 Dim KeyAxisLineButton As Button
-                KeyAxisLineButton = GetSplitButton2()
+                KeyAxisLineButton = SplitButton2
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55383), KeyAxisLineButton, _barChart.Axis(3).Line, _barChart.Axis(3).LineAddEnds, CInt(FormKind))
-                SetSplitButton2(CType(KeyAxisLineButton, SplitButton))
+                SplitButton2 = CType(KeyAxisLineButton, SplitButton)
 
             Case GetSplitButton13().Name 'Connect Means
                 CurrentStep = 573
@@ -93,31 +93,31 @@ Partial Public Class ParetoFrm
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(298618), CumLineButton, _barChart.CumLine.Line, _barChart.CumLine.LineAddEnds, CInt(FormKind))
                 SetSplitButton23(CType(CumLineButton, SplitButton))
 
-            Case GetSplitButton4().Name 'Grid Line Axis2 Top Major
+            Case SplitButton4.Name 'Grid Line Axis2 Top Major
                 CurrentStep = 309
                 Dim CurBut As Button
-                CurBut = GetSplitButton4()
+                CurBut = SplitButton4
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89132), CurBut, _barChart.GridLine1(1).Line, _barChart.GridLine1(1).LineAddEnds, CInt(FormKind))
-                SetSplitButton4(CType(CurBut, SplitButton))
-            Case GetSplitButton3().Name 'Grid Line Axis2 Top Minor
+                SplitButton4 = CType(CurBut, SplitButton)
+            Case SplitButton3.Name 'Grid Line Axis2 Top Minor
                 CurrentStep = 310
                 Dim CurBut As Button
-                CurBut = GetSplitButton3()
+                CurBut = SplitButton3
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89211), CurBut, _barChart.GridLine2(1).Line, _barChart.GridLine2(1).LineAddEnds, CInt(FormKind))
-                SetSplitButton3(CType(CurBut, SplitButton))
+                SplitButton3 = CType(CurBut, SplitButton)
 
-            Case GetSplitButton8().Name 'Grid Line Axis2 Bottom Major
+            Case SplitButton8.Name 'Grid Line Axis2 Bottom Major
                 CurrentStep = 311
                 Dim CurBut As Button
-                CurBut = GetSplitButton8()
+                CurBut = SplitButton8
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89132), CurBut, _barChart.GridLine1(0).Line, _barChart.GridLine1(0).LineAddEnds, CInt(FormKind))
-                SetSplitButton8(CType(CurBut, SplitButton))
-            Case GetSplitButton7().Name 'Grid Line Axis2 Bottom Minor
+                SplitButton8 = CType(CurBut, SplitButton)
+            Case SplitButton7.Name 'Grid Line Axis2 Bottom Minor
                 CurrentStep = 312
                 Dim CurBut As Button
-                CurBut = GetSplitButton7()
+                CurBut = SplitButton7
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89290), CurBut, _barChart.GridLine2(0).Line, _barChart.GridLine2(0).LineAddEnds, CInt(FormKind))
-                SetSplitButton7(CType(CurBut, SplitButton))
+                SplitButton7 = CType(CurBut, SplitButton)
 
             Case GetExportSplit().Name 'Plot BG box
                 CurrentStep = 329
@@ -126,23 +126,23 @@ Partial Public Class ParetoFrm
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55907), FrameBut, _barChart.PlotData.BackgroundFrame, _barChart.PlotData.BackgroundFrameAddEnds, CInt(FormKind))
                 SetExportSplit(CType(FrameBut, SplitButton))
 
-            Case get_SplitButtonFirst().Name 'Legend Box
+            Case SplitButtonFirst.Name 'Legend Box
                 CurrentStep = 319
                 Dim FrameBut As Button
-                FrameBut = get_SplitButtonFirst()
+                FrameBut = SplitButtonFirst
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55964), FrameBut, _barChart.Legend.Frame, _barChart.Legend.FrameAddEnds, CInt(FormKind))
-                set_SplitButtonFirst(CType(FrameBut, SplitButton))
+                SplitButtonFirst = CType(FrameBut, SplitButton)
             Case GetSplitButton12().Name 'Group
                 ' SelectedIndex is zero-based, but Line is numbered from 1. For example, the third
                 ' list entry (index 2) edits Line(3). With nothing selected the index is -1, which
                 ' gives AxisNum 0.
-                AxisNum = Me.get_ParetoCheckedList04().SelectedIndex + 1
+                AxisNum = Me.ParetoCheckedList04.SelectedIndex + 1
 
                 CurrentStep = 320
                 Dim LineNumButton As Button
                 LineNumButton = GetSplitButton12()
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(56013) + AxisNum.ToString + StringTable.ReadString(55239), LineNumButton, _barChart.Line(AxisNum).Line, _barChart.Line(AxisNum).LineAddEnds, CInt(FormKind))
-                SetSplitButton13(CType(LineNumButton, SplitButton))
+                SplitButton13 = CType(LineNumButton, SplitButton)
         End Select
 
         ' Runs once after whichever case matched, so the preview shows the edited style.
@@ -170,15 +170,15 @@ Partial Public Class ParetoFrm
             Case GetSplitButton02().Name ' Background Fill Color
                 ColorBut = GetSplitButton02()
                 PlotRenderer3.UpdateSplitButtonImage(1, Color, ColorBut, _barChart.PlotData.BackgroundFill)
-                SetSplitButton02(ColorBut)
+                SplitButton02 = ColorBut
             Case GetSplitButton01().Name 'Plot Fill (Wall) Color
                 ColorBut = GetSplitButton01()
                 PlotRenderer3.UpdateSplitButtonImage(1, Color, ColorBut, _barChart.PlotData.InteriorFill)
-                SetSplitButton01(ColorBut)
-            Case get_SplitButtonSecond().Name 'Legend Fill
-                ColorBut = get_SplitButtonSecond()
+                SplitButton01 = ColorBut
+            Case SplitButtonSecond.Name 'Legend Fill
+                ColorBut = SplitButtonSecond
                 PlotRenderer3.UpdateSplitButtonImage(1, Color, ColorBut, _barChart.Legend.Fill)
-                set_SplitButtonSecond(ColorBut)
+                SplitButtonSecond = ColorBut
         End Select
 
         StartBackgroundRedraw()
@@ -198,19 +198,19 @@ Partial Public Class ParetoFrm
                 Dim FillBut As Button
                 FillBut = GetSplitButton02()
                 PlotRenderer3.EditFill(FillBut, _barChart.PlotData.BackgroundFill, CInt(FormKind))
-                SetSplitButton02(CType(FillBut, SplitButton))
+                SplitButton02 = CType(FillBut, SplitButton)
             Case GetSplitButton01().Name 'Plot Fill (Wall) Color
                 CurrentStep = 45
                 Dim FillBut As Button
                 FillBut = GetSplitButton01()
                 PlotRenderer3.EditFill(FillBut, _barChart.PlotData.InteriorFill, CInt(FormKind))
-                SetSplitButton01(CType(FillBut, SplitButton))
-            Case get_SplitButtonSecond().Name 'Legend Fill
+                SplitButton01 = CType(FillBut, SplitButton)
+            Case SplitButtonSecond.Name 'Legend Fill
                 CurrentStep = 43
                 Dim FillBut As Button
-                FillBut = get_SplitButtonSecond()
+                FillBut = SplitButtonSecond
                 PlotRenderer3.EditFill(FillBut, _barChart.Legend.Fill, CInt(FormKind))
-                set_SplitButtonSecond(CType(FillBut, SplitButton))
+                SplitButtonSecond = CType(FillBut, SplitButton)
         End Select
 
         StartBackgroundRedraw()
@@ -233,7 +233,7 @@ Partial Public Class ParetoFrm
             Case GetSplitButton22().Name 'Symbol color
                 ' The symbol group follows the list selection plus one. With no selection this
                 ' gives group 0.
-                SymbolNum = Me.get_ParetoCheckedList05().SelectedIndex + 1
+                SymbolNum = Me.ParetoCheckedList05.SelectedIndex + 1
                 AxisHelper.LoadSymbolStructureByIndex(ColorIndex, _barChart.ExtraSymbols.Group(SymbolNum))
                 PlotFormFactory.DrawSymbolImage(3, _barChart.ExtraSymbols.Group(SymbolNum), GetSplitButton22().Image)
         End Select
@@ -250,7 +250,7 @@ Partial Public Class ParetoFrm
         Dim Name As String
         Select Case ActiveSB.Name
             Case GetSplitButton22().Name 'Symbol color
-                I = get_ParetoCheckedList05().SelectedIndex + 1
+                I = ParetoCheckedList05.SelectedIndex + 1
                 CurrentStep = 46
                 ' Keeps the group or series number being edited, next to CurrentStep.
                 _intValue7 = I

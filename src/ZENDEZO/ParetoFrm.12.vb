@@ -22,10 +22,10 @@ Partial Public NotInheritable Class ParetoFrm
         J = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1)
         If ParetoCheckedList03.GetItemChecked(ParetoCheckedList03.SelectedIndex) = False Then
             _barChart.Legend.GLab(J).Show = 0
-            GetPanel05().Enabled = False
+            Panel05.Enabled = False
         Else
             _barChart.Legend.GLab(J).Show = 1
-            GetPanel05().Enabled = True
+            Panel05.Enabled = True
         End If
 
         ' Any nonzero flag value counts as set. Only Show is written back here, and only as 0 or
@@ -106,7 +106,7 @@ Partial Public NotInheritable Class ParetoFrm
         ' The preview is drawn onto the button fetched above and then stored back through its
         ' setter.
         PlotRenderer3.DrawLinePreview(0, LineButton, _barChart.Line(J).Line)
-        SetSplitButton13(LineButton)
+        SplitButton13 = LineButton
         FillLegendList(_barChart.NumLines - 1)
         DisableControl()
         StartBackgroundRedraw()
@@ -317,9 +317,9 @@ Partial Public NotInheritable Class ParetoFrm
         ' other type makes CType throw inside the worker.
         temp1 = CType(e.Argument(0), BarChartRenderer.BarChartStructure).Clone
         PlotData2 = CType(e.Argument(1), LegendDrawing.BoxPlotInStructure).Clone
-        Worker = GetBackgroundWorker()
+        Worker = BackgroundWorker
         Call ChartRenderer.RenderChart(PlotData2, temp1, Worker)
-        SetBackgroundWorker(Worker)
+        BackgroundWorker = Worker
     End Sub
 
     Private Sub OnRenderCompleted(ByVal sender As Object, ByVal e As ComponentModel.RunWorkerCompletedEventArgs)
@@ -331,9 +331,9 @@ Partial Public NotInheritable Class ParetoFrm
             ' minimized. The counter below still advances in both of those cases.
             If _eventsWired = True Then
                 If WindowState <> FormWindowState.Minimized Then
-                    PreviewBox = GetPreviewPicture()
+                    PreviewBox = PreviewPicture
                     ChartHelpers.LoadImageFile(BoxPlot.SPL.MetaFileName, PreviewBox)
-                    SetPreviewPicture(CType(PreviewBox, PictureBoxNC))
+                    PreviewPicture = CType(PreviewBox, PictureBoxNC)
                 End If
             End If
             _intValue13 = _intValue13 + 1
@@ -364,13 +364,13 @@ Partial Public NotInheritable Class ParetoFrm
 
         Combo = GetComboBox01()
         SetComboBoxIndex(Combo, StringTable.ReadString(89458), _barChart.Legend.GLabColorSource)
-        SetComboBox01(Combo)
+        ComboBox01 = Combo
         Combo = GetComboBox3()
         SetComboBoxIndex(Combo, StringTable.ReadString(60753), _barChart.Legend.GLabSymDisplayType)
-        SetComboBox32(Combo)
+        ComboBox32 = Combo
         Combo = GetComboBox03()
         SetComboBoxIndex(Combo, StringTable.ReadString(138991), _barChart.Legend.SLabColorSource)
-        SetComboBox033(Combo)
+        ComboBox033 = Combo
     End Sub
 #End Region
 

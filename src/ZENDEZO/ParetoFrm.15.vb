@@ -73,15 +73,15 @@ Partial Public NotInheritable Class ParetoFrm
 
         ' Only the flags for axes 0 and 1 drive these two buttons.
         If _hasMajorElementsAxes01 = 0 Then
-            Me.GetButton012().Enabled = False
+            Me.Button012.Enabled = False
         Else
-            Me.GetButton012().Enabled = True
+            Me.Button012.Enabled = True
         End If
 
         If _hasMinorElementsAxes01 = 0 Then
-            Me.GetButton043().Enabled = False
+            Me.Button043.Enabled = False
         Else
-            Me.GetButton043().Enabled = True
+            Me.Button043.Enabled = True
         End If
     End Sub
 

@@ -171,13 +171,13 @@ Partial Public NotInheritable Class ParetoFrm
 				_barChart.Axis(1).Scale = GetComboBox013().SelectedIndex + 1
 				Select Case _barChart.Axis(1).Scale
 					Case 1 'Normal
-						GetPanel042().Enabled = False
-						GetButtonNC6().Enabled = True
-						GetButtonNC5().Enabled = True
+						Panel042.Enabled = False
+						ButtonNC6.Enabled = True
+						ButtonNC5.Enabled = True
 					Case 2 'Log.
-						GetPanel042().Enabled = True
-						GetButtonNC6().Enabled = False
-						GetButtonNC5().Enabled = False
+						Panel042.Enabled = True
+						ButtonNC6.Enabled = False
+						ButtonNC5.Enabled = False
 				End Select
 		End Select
 		
@@ -279,7 +279,7 @@ Partial Public NotInheritable Class ParetoFrm
 			End If
 			
 			_intValue18 = 0
-			GetBackgroundWorker().RunWorkerAsync(New Object() {_barChart, BoxPlot})
+			BackgroundWorker.RunWorkerAsync(New Object() {_barChart, BoxPlot})
 		Else
 			_intValue18 = 1
 		End If
@@ -356,7 +356,7 @@ Partial Public NotInheritable Class ParetoFrm
 		Dim TabPage As TabPage
 		Dim ctl As Control
 		
-		For Each TabPage In GetMainTabControl().TabPages
+		For Each TabPage In MainTabControl.TabPages
 			For Each ctl In TabPage.Controls
 				GetSidebarBorderPanel().Controls.Add(ctl)
 			Next ctl

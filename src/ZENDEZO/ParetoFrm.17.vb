@@ -53,7 +53,7 @@ Partial Public NotInheritable Class ParetoFrm
         Next
 
         'Panels
-        For Each page As TabPage In Me.GetMainTabControl().TabPages
+        For Each page As TabPage In Me.MainTabControl.TabPages
             For Each ctr2 As Control In page.Controls
                 If TypeOf ctr2 Is PanelLabelTop Then
                     Dim ID As Integer = SeriesModule.ParseIntegerField(ctr2.Name)
@@ -123,7 +123,7 @@ Partial Public NotInheritable Class ParetoFrm
                                     ' whose bottom lies within one heading-line height above the
                                     ' selected top, e.g. top 100 and height 24 accept bottoms 76
                                     ' to 100.
-                                    If ctr.Bottom <= Me._orangeButton.Top And ctr.Bottom >= Me._orangeButton.Top - Me.GetHeadingLine1().Height Then
+                                    If ctr.Bottom <= Me._orangeButton.Top And ctr.Bottom >= Me._orangeButton.Top - Me.HeadingLine1.Height Then
                                         ' A synthetic left click reuses the selection and
                                         ' panel-switching logic.
                                         Me.OnButtonMouseDown(ctr, New System.Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
@@ -137,7 +137,7 @@ Partial Public NotInheritable Class ParetoFrm
                         For Each ctr As Control In Me.GetFooterPanel().Controls
                             If Not (ctr Is Me._orangeButton) And ctr.Visible Then
                                 If TypeOf ctr Is ButtonOrange Then
-                                    If ctr.Top >= Me._orangeButton.Bottom And ctr.Top <= Me._orangeButton.Bottom + Me.GetHeadingLine1().Height Then
+                                    If ctr.Top >= Me._orangeButton.Bottom And ctr.Top <= Me._orangeButton.Bottom + Me.HeadingLine1.Height Then
                                         Me.OnButtonMouseDown(ctr, New System.Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
                                         Dim ok As Boolean = ctr.Focus()
                                         Exit For
@@ -152,7 +152,7 @@ Partial Public NotInheritable Class ParetoFrm
             End If
         ElseIf keyData = Keys.Tab And Me.GetHelpButton().Focused Then
             If GlobalSettings.PlotWidth = 0 Then
-                Dim ok As Boolean = Me.GetCancelButton2().Focus()
+                Dim ok As Boolean = Me.CancelButton2.Focus()
                 ret = True
             End If
         End If
@@ -183,15 +183,15 @@ Partial Public NotInheritable Class ParetoFrm
         End If
 
         Dim button As Button = GetHelpButton()
-        Dim curvedPanel As Panel = GetCurvedPanel()
-        Dim mainPanel As Panel = GetMainPanel()
-        Dim mainSplit As SplitContainer = GetMainSplit()
+        Dim curvedPanel As Panel = CurvedPanel
+        Dim mainPanel As Panel = MainPanel
+        Dim mainSplit As SplitContainer = MainSplit
         ' The collapse state follows PlotWidth = 0; the changed controls are stored back through
         ' the setters.
         ChartHelpers.TogglePanelCollapse(GlobalSettings.PlotWidth = 0, button, curvedPanel, mainPanel, mainSplit)
-        SetMainSplit(mainSplit)
-        SetMainPanel2(CType(mainPanel, PanelNC))
-        SetCurvedPanel(CType(curvedPanel, PanelCurvedNC))
+        MainSplit = mainSplit
+        MainPanel2 = CType(mainPanel, PanelNC)
+        CurvedPanel = CType(curvedPanel, PanelCurvedNC)
         SetInputButton(CType(button, ButtonNC))
 
     End Sub
@@ -226,7 +226,7 @@ Partial Public NotInheritable Class ParetoFrm
 
     Private Sub OnProxyButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' Forwards the click so both buttons run the same handlers.
-        Me.GetActionButton().PerformClick()
+        Me.ActionButton.PerformClick()
 
     End Sub
 
@@ -234,9 +234,9 @@ Partial Public NotInheritable Class ParetoFrm
 
         ' Check changes are ignored until _eventsWired is True.
         If _eventsWired Then
-            Dim picture As PictureBox = GetPreviewPicture()
-            ChartHelpers.ApplyPictureDisplayMode(GetOptionCheck().Checked, picture, 0)
-            SetPreviewPicture(CType(picture, PictureBoxNC))
+            Dim picture As PictureBox = PreviewPicture
+            ChartHelpers.ApplyPictureDisplayMode(OptionCheck.Checked, picture, 0)
+            PreviewPicture = CType(picture, PictureBoxNC)
         End If
 
     End Sub
@@ -251,11 +251,11 @@ Partial Public NotInheritable Class ParetoFrm
         Select Case BoxPlot.SPL.GraphicsInitType
             Case 0, 1
 
-                GlobalSettings.IsPrinting = Me.GetCheckCancelInteractive().Checked
+                GlobalSettings.IsPrinting = Me.CheckCancelInteractive.Checked
 
             Case 2
 
-                GlobalSettings.IsSaved = Me.GetCheckCancelInteractive().Checked
+                GlobalSettings.IsSaved = Me.CheckCancelInteractive.Checked
 
         End Select
 

@@ -18,95 +18,95 @@ Partial Public NotInheritable Class ParetoFrm
             ' handled here needs a distinct Name.
             ComboBoxName = CType(sender, ComboBox).Name
 
-            If ComboBoxName = CType(GetComboBox05(), Control).Name Then
-                _barChart.Axis(0).Label.Text = CType(GetComboBox05(), ComboBox).Text
-            ElseIf ComboBoxName = CType(GetComboBox22(), Control).Name Then
-                _barChart.Axis(1).Label.Text = CType(GetComboBox22(), ComboBox).Text
-            ElseIf ComboBoxName = CType(GetComboBox06(), Control).Name Then
-                _barChart.Axis(2).Label.Text = CType(GetComboBox06(), ComboBox).Text
-            ElseIf ComboBoxName = CType(GetComboBox12(), Control).Name Then
-                _barChart.Axis(3).Label.Text = CType(GetComboBox12(), ComboBox).Text
-            ElseIf ComboBoxName = CType(GetComboBox04(), Control).Name Then
-                _barChart.Labs.Title1(2).Text = CType(GetComboBox04(), ComboBox).Text
-            ElseIf ComboBoxName = CType(GetComboBox032(), Control).Name Then
-                _barChart.Labs.Title2(2).Text = CType(GetComboBox032(), ComboBox).Text
-            ElseIf ComboBoxName = CType(GetComboBox022(), Control).Name Then
-                _barChart.Labs.Title1(3).Text = CType(GetComboBox022(), ComboBox).Text
-            ElseIf ComboBoxName = CType(GetComboBox012(), Control).Name Then
-                _barChart.Labs.Title2(3).Text = CType(GetComboBox012(), ComboBox).Text
-            ElseIf ComboBoxName = CType(get_ComboBoxNc(), Control).Name Then
-                _barChart.Labs.Title1(0).Text = CType(get_ComboBoxNc(), ComboBox).Text
-            ElseIf ComboBoxName = CType(GetComboBox5(), Control).Name Then
-                _barChart.Labs.Title2(0).Text = CType(GetComboBox5(), ComboBox).Text
-            ElseIf ComboBoxName = CType(GetComboBox4(), Control).Name Then
-                _barChart.Labs.Title1(1).Text = CType(GetComboBox4(), ComboBox).Text
-            ElseIf ComboBoxName = CType(GetComboBox32(), Control).Name Then
-                _barChart.Labs.Title2(1).Text = CType(GetComboBox32(), ComboBox).Text
-            ElseIf ComboBoxName = CType(GetFilterComboBox(), Control).Name Then
-                _barChart.Legend.Label.Text = CType(GetFilterComboBox(), ComboBox).Text
-            ElseIf ComboBoxName = CType(get_ParetoComboBox04(), Control).Name Then
-                _barChart.Legend.Label2.Text = CType(get_ParetoComboBox04(), ComboBox).Text
-            ElseIf ComboBoxName = CType(GetSortCombo(), Control).Name Then
-                _barChart.Axis(0).Ref.MaxHold = CType(GetSortCombo(), ComboBox).Text
+            If ComboBoxName = CType(ComboBox05, Control).Name Then
+                _barChart.Axis(0).Label.Text = CType(ComboBox05, ComboBox).Text
+            ElseIf ComboBoxName = CType(ComboBox22, Control).Name Then
+                _barChart.Axis(1).Label.Text = CType(ComboBox22, ComboBox).Text
+            ElseIf ComboBoxName = CType(ComboBox06, Control).Name Then
+                _barChart.Axis(2).Label.Text = CType(ComboBox06, ComboBox).Text
+            ElseIf ComboBoxName = CType(ComboBox12, Control).Name Then
+                _barChart.Axis(3).Label.Text = CType(ComboBox12, ComboBox).Text
+            ElseIf ComboBoxName = CType(ComboBox04, Control).Name Then
+                _barChart.Labs.Title1(2).Text = CType(ComboBox04, ComboBox).Text
+            ElseIf ComboBoxName = CType(ComboBox032, Control).Name Then
+                _barChart.Labs.Title2(2).Text = CType(ComboBox032, ComboBox).Text
+            ElseIf ComboBoxName = CType(ComboBox022, Control).Name Then
+                _barChart.Labs.Title1(3).Text = CType(ComboBox022, ComboBox).Text
+            ElseIf ComboBoxName = CType(ComboBox012, Control).Name Then
+                _barChart.Labs.Title2(3).Text = CType(ComboBox012, ComboBox).Text
+            ElseIf ComboBoxName = CType(ComboBoxNc, Control).Name Then
+                _barChart.Labs.Title1(0).Text = CType(ComboBoxNc, ComboBox).Text
+            ElseIf ComboBoxName = CType(ComboBox5, Control).Name Then
+                _barChart.Labs.Title2(0).Text = CType(ComboBox5, ComboBox).Text
+            ElseIf ComboBoxName = CType(ComboBox4, Control).Name Then
+                _barChart.Labs.Title1(1).Text = CType(ComboBox4, ComboBox).Text
+            ElseIf ComboBoxName = CType(ComboBox32, Control).Name Then
+                _barChart.Labs.Title2(1).Text = CType(ComboBox32, ComboBox).Text
+            ElseIf ComboBoxName = CType(FilterComboBox, Control).Name Then
+                _barChart.Legend.Label.Text = CType(FilterComboBox, ComboBox).Text
+            ElseIf ComboBoxName = CType(ParetoComboBox04, Control).Name Then
+                _barChart.Legend.Label2.Text = CType(ParetoComboBox04, ComboBox).Text
+            ElseIf ComboBoxName = CType(SortCombo, Control).Name Then
+                _barChart.Axis(0).Ref.MaxHold = CType(SortCombo, ComboBox).Text
                 ' Axis 1 always copies axis 0's hold and line limits, so the two stay paired. Set
                 ' axis 0 first, because axis 1 reads it back.
                 _barChart.Axis(1).Ref.MaxHold = _barChart.Axis(0).Ref.MaxHold
-            ElseIf ComboBoxName = CType(GetFilterCombo(), Control).Name Then
-                _barChart.Axis(0).Ref.MinHold = CType(GetFilterCombo(), ComboBox).Text
+            ElseIf ComboBoxName = CType(FilterCombo, Control).Name Then
+                _barChart.Axis(0).Ref.MinHold = CType(FilterCombo, ComboBox).Text
                 _barChart.Axis(1).Ref.MinHold = _barChart.Axis(0).Ref.MinHold
-            ElseIf ComboBoxName = CType(GetYearCombo(), Control).Name Then
-                _barChart.Axis(0).Ref.MaxLineStr = CType(GetYearCombo(), ComboBox).Text
+            ElseIf ComboBoxName = CType(YearCombo, Control).Name Then
+                _barChart.Axis(0).Ref.MaxLineStr = CType(YearCombo, ComboBox).Text
                 _barChart.Axis(1).Ref.MaxLineStr = _barChart.Axis(0).Ref.MaxLineStr
-            ElseIf ComboBoxName = CType(GetMonthCombo(), Control).Name Then
-                _barChart.Axis(0).Ref.MinLineStr = CType(GetMonthCombo(), ComboBox).Text
+            ElseIf ComboBoxName = CType(MonthCombo, Control).Name Then
+                _barChart.Axis(0).Ref.MinLineStr = CType(MonthCombo, ComboBox).Text
                 _barChart.Axis(1).Ref.MinLineStr = _barChart.Axis(0).Ref.MinLineStr
-            ElseIf ComboBoxName = CType(GetGroupCombo(), Control).Name Then
-                _barChart.Axis(3).Ref.MaxLineStr = CType(GetGroupCombo(), ComboBox).Text
+            ElseIf ComboBoxName = CType(GroupCombo, Control).Name Then
+                _barChart.Axis(3).Ref.MaxLineStr = CType(GroupCombo, ComboBox).Text
                 ' Here the pairing runs the other way: axis 3 takes the edit and axis 2 copies it.
                 _barChart.Axis(2).Ref.MaxLineStr = _barChart.Axis(3).Ref.MaxLineStr
-            ElseIf ComboBoxName = CType(GetRegionCombo(), Control).Name Then
-                _barChart.Axis(3).Ref.MinLineStr = CType(GetRegionCombo(), ComboBox).Text
+            ElseIf ComboBoxName = CType(RegionCombo, Control).Name Then
+                _barChart.Axis(3).Ref.MinLineStr = CType(RegionCombo, ComboBox).Text
                 _barChart.Axis(2).Ref.MinLineStr = _barChart.Axis(3).Ref.MinLineStr
-            ElseIf ComboBoxName = CType(GetLevelCombo(), Control).Name Then
-                _barChart.Axis(3).CrossesAxis = CType(GetLevelCombo(), ComboBox).Text
-            ElseIf ComboBoxName = CType(GetEndCombo(), Control).Name Then
-                _barChart.Axis(2).CrossesAxis = CType(GetEndCombo(), ComboBox).Text
-            ElseIf ComboBoxName = CType(GetDayCombo(), Control).Name Then
-                _barChart.Axis(0).CrossesAxis = CType(GetDayCombo(), ComboBox).Text
-            ElseIf ComboBoxName = CType(GetStartCombo(), Control).Name Then
-                _barChart.Axis(1).CrossesAxis = CType(GetStartCombo(), ComboBox).Text
-            ElseIf ComboBoxName = CType(GetPeriodCombo(), Control).Name Then
+            ElseIf ComboBoxName = CType(LevelCombo, Control).Name Then
+                _barChart.Axis(3).CrossesAxis = CType(LevelCombo, ComboBox).Text
+            ElseIf ComboBoxName = CType(EndCombo, Control).Name Then
+                _barChart.Axis(2).CrossesAxis = CType(EndCombo, ComboBox).Text
+            ElseIf ComboBoxName = CType(DayCombo, Control).Name Then
+                _barChart.Axis(0).CrossesAxis = CType(DayCombo, ComboBox).Text
+            ElseIf ComboBoxName = CType(StartCombo, Control).Name Then
+                _barChart.Axis(1).CrossesAxis = CType(StartCombo, ComboBox).Text
+            ElseIf ComboBoxName = CType(PeriodCombo, Control).Name Then
                 ' Only the two Y range edits set _groupCountChanged. Nothing in this handler
                 ' clears it.
                 _groupCountChanged = 1
-                Reporting.NumberParser.ParseNumberOrZero(CType(GetPeriodCombo(), ComboBox).Text, _barChart.AxisLimits.YMin)
-            ElseIf ComboBoxName = CType(GetUnitCombo(), Control).Name Then
+                Reporting.NumberParser.ParseNumberOrZero(CType(PeriodCombo, ComboBox).Text, _barChart.AxisLimits.YMin)
+            ElseIf ComboBoxName = CType(UnitCombo, Control).Name Then
                 _groupCountChanged = 1
-                Reporting.NumberParser.ParseNumberOrZero(CType(GetUnitCombo(), ComboBox).Text, _barChart.AxisLimits.YMax)
-            ElseIf ComboBoxName = CType(GetModeCombo(), Control).Name Then
-                _barChart.GridLine1(0).Txt = CType(GetModeCombo(), ComboBox).Text
+                Reporting.NumberParser.ParseNumberOrZero(CType(UnitCombo, ComboBox).Text, _barChart.AxisLimits.YMax)
+            ElseIf ComboBoxName = CType(ModeCombo, Control).Name Then
+                _barChart.GridLine1(0).Txt = CType(ModeCombo, ComboBox).Text
                 ' BuildExtraLines is rebuilt from all four grid line entries, so the edited text
                 ' must be stored before the call. Vertical labels are rebuilt afterwards from the
                 ' new lines.
                 Reporting.PlotFormFactory.BuildExtraLines(_barChart.NumExtraLines, _barChart.ExtraLines, _barChart.ExtraLineAddEnds, _barChart.GridLine1(0), _barChart.GridLine2(0), _barChart.GridLine1(1), _barChart.GridLine2(1))
                 RebuildVerticalLabels()
-            ElseIf ComboBoxName = CType(GetTypeCombo(), Control).Name Then
-                _barChart.GridLine2(0).Txt = CType(GetTypeCombo(), ComboBox).Text
+            ElseIf ComboBoxName = CType(TypeCombo, Control).Name Then
+                _barChart.GridLine2(0).Txt = CType(TypeCombo, ComboBox).Text
                 Reporting.PlotFormFactory.BuildExtraLines(_barChart.NumExtraLines, _barChart.ExtraLines, _barChart.ExtraLineAddEnds, _barChart.GridLine1(0), _barChart.GridLine2(0), _barChart.GridLine1(1), _barChart.GridLine2(1))
                 RebuildVerticalLabels()
-            ElseIf ComboBoxName = CType(GetOrderCombo(), Control).Name Then
-                _barChart.GridLine1(1).Txt = CType(GetOrderCombo(), ComboBox).Text
+            ElseIf ComboBoxName = CType(OrderCombo, Control).Name Then
+                _barChart.GridLine1(1).Txt = CType(OrderCombo, ComboBox).Text
                 Reporting.PlotFormFactory.BuildExtraLines(_barChart.NumExtraLines, _barChart.ExtraLines, _barChart.ExtraLineAddEnds, _barChart.GridLine1(0), _barChart.GridLine2(0), _barChart.GridLine1(1), _barChart.GridLine2(1))
                 RebuildVerticalLabels()
-            ElseIf ComboBoxName = CType(GetKindCombo(), Control).Name Then
-                _barChart.GridLine2(1).Txt = CType(GetKindCombo(), ComboBox).Text
+            ElseIf ComboBoxName = CType(KindCombo, Control).Name Then
+                _barChart.GridLine2(1).Txt = CType(KindCombo, ComboBox).Text
                 Reporting.PlotFormFactory.BuildExtraLines(_barChart.NumExtraLines, _barChart.ExtraLines, _barChart.ExtraLineAddEnds, _barChart.GridLine1(0), _barChart.GridLine2(0), _barChart.GridLine1(1), _barChart.GridLine2(1))
                 RebuildVerticalLabels()
-            ElseIf ComboBoxName = CType(GetComboBoxNC1(), Control).Name Then
+            ElseIf ComboBoxName = CType(ComboBoxNC1, Control).Name Then
                 ' The last two branches set the "other" category value and label from the text.
-                _barChart.OtherValue = CType(GetComboBoxNC1(), ComboBox).Text
-            ElseIf ComboBoxName = CType(GetComboBoxNC3(), Control).Name Then
-                _barChart.OtherLabel = CType(GetComboBoxNC3(), ComboBox).Text
+                _barChart.OtherValue = CType(ComboBoxNC1, ComboBox).Text
+            ElseIf ComboBoxName = CType(ComboBoxNC3, Control).Name Then
+                _barChart.OtherLabel = CType(ComboBoxNC3, ComboBox).Text
             End If
 
             ' Every wired change redraws, including one from a combo box no branch matched.
@@ -132,7 +132,7 @@ Partial Public NotInheritable Class ParetoFrm
 
         CheckBoxName = CType(sender, CheckedListBox).Name
 
-        If CheckBoxName = get_ParetoCheckedList02().Name Then
+        If CheckBoxName = ParetoCheckedList02.Name Then
             ' e.Index is zero-based, and _intArray4 is read one slot up. Position 0 maps to
             ' _intArray4(1), the legend label index for that row.
             Index = _intArray4(e.Index + 1)
@@ -149,7 +149,7 @@ Partial Public NotInheritable Class ParetoFrm
                 End If
                 StartBackgroundRedraw()
             End If
-        ElseIf CheckBoxName = get_ParetoCheckedList01().Name Then
+        ElseIf CheckBoxName = ParetoCheckedList01.Name Then
             ' _intArray3 maps rows of this list to SLab indices with the same one-slot offset.
             Index = _intArray3(e.Index + 1)
             If Index <= _barChart.Legend.NumSLab And Index > 0 Then
@@ -162,7 +162,7 @@ Partial Public NotInheritable Class ParetoFrm
                 End If
                 StartBackgroundRedraw()
             End If
-        ElseIf CheckBoxName = get_ParetoCheckedList04().Name Then
+        ElseIf CheckBoxName = ParetoCheckedList04.Name Then
             If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
                 ' List rows map straight to Line(1..), so row order must match the line order. No
                 ' bounds check is made here.
@@ -176,7 +176,7 @@ Partial Public NotInheritable Class ParetoFrm
             ' active set.
             Call FillLegendList(_barChart.NumLines - 1)
             StartBackgroundRedraw()
-        ElseIf CheckBoxName = get_ParetoCheckedList05().Name Then
+        ElseIf CheckBoxName = ParetoCheckedList05.Name Then
             If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
                 _barChart.ExtraSymbols.Ref(e.Index + 1).Active = 0
                 CType(GetPanel72(), Control).Enabled = False
@@ -188,7 +188,7 @@ Partial Public NotInheritable Class ParetoFrm
             ' symbols shows.
             Call ApplyLegendSymbols()
             StartBackgroundRedraw()
-        ElseIf CheckBoxName = get_ParetoCheckedList06().Name Then
+        ElseIf CheckBoxName = ParetoCheckedList06.Name Then
             If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
                 _barChart.Labs.Comments(e.Index + 1).Active = 0
                 CType(GetPanel6(), Control).Enabled = False

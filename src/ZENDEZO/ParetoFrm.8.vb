@@ -121,32 +121,32 @@ Partial Public NotInheritable Class ParetoFrm
 				_barChart.PlotData.DataHeight = Convert.ToInt32(SecondarySpinBox.Value)
 
 				'Legend
-			Case GetSpinBox10().Name
-				_barChart.Legend.MarginInside(0) = Convert.ToInt32(GetSpinBox10().Value)
-			Case GetSpinBox9().Name
-				_barChart.Legend.MarginInside(1) = Convert.ToInt32(GetSpinBox9().Value)
-			Case GetSpinBox8().Name
-				_barChart.Legend.MarginInside(2) = Convert.ToInt32(GetSpinBox8().Value)
-			Case GetSpinBox7().Name
-				_barChart.Legend.MarginInside(3) = Convert.ToInt32(GetSpinBox7().Value)
-			Case GetSpinBox6().Name
-				_barChart.Legend.MarginInsideBetweenColumns = Convert.ToInt32(GetSpinBox6().Value)
+			Case SpinBox10.Name
+				_barChart.Legend.MarginInside(0) = Convert.ToInt32(SpinBox10.Value)
+			Case SpinBox9.Name
+				_barChart.Legend.MarginInside(1) = Convert.ToInt32(SpinBox9.Value)
+			Case SpinBox8.Name
+				_barChart.Legend.MarginInside(2) = Convert.ToInt32(SpinBox8.Value)
+			Case SpinBox7.Name
+				_barChart.Legend.MarginInside(3) = Convert.ToInt32(SpinBox7.Value)
+			Case SpinBox6.Name
+				_barChart.Legend.MarginInsideBetweenColumns = Convert.ToInt32(SpinBox6.Value)
 			Case ParetoSpinBox06.Name
 				_barChart.Legend.MarginBetweenRowSections = Convert.ToInt32(ParetoSpinBox06.Value)
 			Case ParetoSpinBox02.Name
 				_barChart.Legend.MarginInsideBetweenSymText = Convert.ToInt32(ParetoSpinBox02.Value)
 			Case TotalSpinBox.Name
 				_barChart.Legend.Margin(0) = Convert.ToInt32(TotalSpinBox.Value)
-			Case GetSpinBox3().Name
-				_barChart.Legend.Margin(1) = Convert.ToInt32(GetSpinBox3().Value)
-			Case GetSpinBox42().Name
-				_barChart.Legend.Margin(2) = Convert.ToInt32(GetSpinBox42().Value)
-			Case GetSpinBox5().Name
-				_barChart.Legend.Margin(3) = Convert.ToInt32(GetSpinBox5().Value)
-			Case GetSpinBox1().Name
-				_barChart.Legend.SpacingAfter = Convert.ToInt32(GetSpinBox1().Value)
-			Case GetSpinBox22().Name
-				_barChart.Legend.SpacingBefore = Convert.ToInt32(GetSpinBox22().Value)
+			Case SpinBox3.Name
+				_barChart.Legend.Margin(1) = Convert.ToInt32(SpinBox3.Value)
+			Case SpinBox42.Name
+				_barChart.Legend.Margin(2) = Convert.ToInt32(SpinBox42.Value)
+			Case SpinBox5.Name
+				_barChart.Legend.Margin(3) = Convert.ToInt32(SpinBox5.Value)
+			Case SpinBox1.Name
+				_barChart.Legend.SpacingAfter = Convert.ToInt32(SpinBox1.Value)
+			Case SpinBox22.Name
+				_barChart.Legend.SpacingBefore = Convert.ToInt32(SpinBox22.Value)
 			Case SpinBoxFifth.Name
 				_barChart.Legend.ShiftV = Convert.ToInt32(SpinBoxFifth.Value)
 			Case SpinBoxFourth.Name
@@ -159,8 +159,8 @@ Partial Public NotInheritable Class ParetoFrm
 			Case GetSpinBox11().Name
 				_barChart.Legend.SLab(_intArray3(ParetoCheckedList01.SelectedIndex + 1)).SymbolSize = Convert.ToInt32(GetSpinBox11().Value)
 				'Symbol Size Group
-			Case GetSpinBox01().Name
-				_barChart.Legend.GLab(0).SymbolSize = Convert.ToInt32(GetSpinBox01().Value)
+			Case SpinBox01.Name
+				_barChart.Legend.GLab(0).SymbolSize = Convert.ToInt32(SpinBox01.Value)
 			Case GetSpinBox12().Name
 				i = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1)
 				_barChart.Legend.GLab(i).SymbolSize = Convert.ToInt32(GetSpinBox12().Value)
@@ -173,12 +173,12 @@ Partial Public NotInheritable Class ParetoFrm
 			Case ParetoSpinBox05.Name
 				_barChart.Legend.SLab(_intArray3(ParetoCheckedList01.SelectedIndex + 1)).VerticalSpace = Convert.ToInt32(ParetoSpinBox05.Value)
 				'Symbol Text Width and Length
-			Case GetSpinBox04().Name
-				_barChart.Legend.VLab(0).Width = Convert.ToInt32(GetSpinBox04().Value)
+			Case SpinBox04.Name
+				_barChart.Legend.VLab(0).Width = Convert.ToInt32(SpinBox04.Value)
 			Case GetSpinBox03().Name
 				_barChart.Legend.VLab(_intArray4(ParetoCheckedList02.SelectedIndex + 1)).Width = Convert.ToInt32(GetSpinBox03().Value)
-			Case GetSpinBox05().Name
-				_barChart.Legend.VLab(0).Length = Convert.ToInt32(GetSpinBox05().Value)
+			Case SpinBox05.Name
+				_barChart.Legend.VLab(0).Length = Convert.ToInt32(SpinBox05.Value)
 			Case GetSpinBox02().Name
 				_barChart.Legend.VLab(_intArray4(ParetoCheckedList02.SelectedIndex + 1)).Length = Convert.ToInt32(GetSpinBox02().Value)
 

@@ -102,11 +102,11 @@ Partial Public NotInheritable Class ParetoFrm
         If Not _eventsWired Then Exit Sub
         If CType(d, System.Windows.Forms.RadioButton).Checked Then
             Select Case CType(d, System.Windows.Forms.RadioButton).Name
-                Case GetRadioButtonNC1.Name
+                Case RadioButtonNC1.Name
                     ' Orientation is stored before ApplyOrientationLayout runs; keep that order.
                     _barChart.PlotData.Orientation = 1
                     _barChart.ApplyOrientationLayout()
-                Case GetRadioButtonNC2.Name
+                Case RadioButtonNC2.Name
                     _barChart.PlotData.Orientation = 0
                     _barChart.ApplyOrientationLayout()
             End Select
@@ -119,15 +119,15 @@ Partial Public NotInheritable Class ParetoFrm
         ' SelectedIndex is stored as it is, so item order in each combo box must match the values
         ' of its setting. With no item selected, WinForms gives -1, and that value is stored.
         Select Case CType(d, System.Windows.Forms.ComboBox).Name
-            Case GetComboBox023.Name
-                _barChart.Legend.VLabColorSource = GetComboBox023.SelectedIndex
-            Case GetComboBox042.Name
-                _barChart.Legend.VLabWidthSource = GetComboBox042.SelectedIndex
+            Case ComboBox023.Name
+                _barChart.Legend.VLabColorSource = ComboBox023.SelectedIndex
+            Case ComboBox042.Name
+                _barChart.Legend.VLabWidthSource = ComboBox042.SelectedIndex
                 ' Width source 0 is Auto, and the manual width panel is disabled for it.
                 If _barChart.Legend.VLabWidthSource = 0 Then 'Auto
-                    GetPanel11.Enabled = False
+                    panel11.Enabled = False
                 Else
-                    GetPanel11.Enabled = True
+                    panel11.Enabled = True
                 End If
             Case GetComboBox03.Name
                 _barChart.Legend.SLabColorSource = GetComboBox03.SelectedIndex
@@ -139,38 +139,38 @@ Partial Public NotInheritable Class ParetoFrm
                 _barChart.Legend.NumColumns = ParetoComboBox02.SelectedIndex
             Case GetComboBox01.Name
                 _barChart.Legend.GLabColorSource = GetComboBox01.SelectedIndex
-            Case GetComboBox2.Name
-                _barChart.Legend.GLabUseActualSymSize = GetComboBox2.SelectedIndex
+            Case ComboBox2.Name
+                _barChart.Legend.GLabUseActualSymSize = ComboBox2.SelectedIndex
             Case GetComboBox3.Name
                 _barChart.Legend.GLabSymDisplayType = GetComboBox3.SelectedIndex
-            Case GetComboBox52.Name
-                _barChart.Legend.SLabUseActualSymSize = GetComboBox52.SelectedIndex
-            Case GetComboBox42.Name
-                _barChart.Legend.SLabDisplayAsSquares = GetComboBox42.SelectedIndex
-            Case GetComboBox1.Name
-                _barChart.Legend.VertSpacingType = GetComboBox1.SelectedIndex
-            Case GetComboBoxNC2.Name
-                _barChart.DataLabelPosition = GetComboBoxNC2.SelectedIndex
-            Case GetComboBox02.Name
-                _barChart.Axis(0).LogBaseId = GetComboBox02.SelectedIndex
+            Case ComboBox52.Name
+                _barChart.Legend.SLabUseActualSymSize = ComboBox52.SelectedIndex
+            Case ComboBox42.Name
+                _barChart.Legend.SLabDisplayAsSquares = ComboBox42.SelectedIndex
+            Case ComboBox1.Name
+                _barChart.Legend.VertSpacingType = ComboBox1.SelectedIndex
+            Case ComboBoxNC2.Name
+                _barChart.DataLabelPosition = ComboBoxNC2.SelectedIndex
+            Case ComboBox02.Name
+                _barChart.Axis(0).LogBaseId = ComboBox02.SelectedIndex
                 ' Axis 1 copies axis 0, so both axes always share one log base.
                 _barChart.Axis(1).LogBaseId = _barChart.Axis(0).LogBaseId
-            Case GetComboBox033.Name
-                _barChart.Axis(0).LogFormat = GetComboBox033.SelectedIndex
+            Case ComboBox033.Name
+                _barChart.Axis(0).LogFormat = ComboBox033.SelectedIndex
                 ' The log format is shared the same way.
                 _barChart.Axis(1).LogFormat = _barChart.Axis(0).LogFormat
             Case GetComboBox013.Name
                 ApplyAxisScale(1)
-            Case GetComboBoxNC4.Name
-                _barChart.AxisScale = GetComboBoxNC4.SelectedIndex
+            Case comboBoxNc4.Name
+                _barChart.AxisScale = comboBoxNc4.SelectedIndex
                 ' The check box is enabled only for the cumulative scale.
                 If _barChart.AxisScale = Enums._ParetoScale.Cumulative Then
                     GetCheckBoxNC3.Enabled = True
                 Else
                     GetCheckBoxNC3.Enabled = False
                 End If
-            Case GetComboBoxNC5.Name
-                _barChart.SortOrder = GetComboBoxNC5.SelectedIndex
+            Case comboBoxNc5.Name
+                _barChart.SortOrder = comboBoxNc5.SelectedIndex
         End Select
         StartBackgroundRedraw()
     End Sub
