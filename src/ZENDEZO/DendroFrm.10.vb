@@ -23,19 +23,19 @@ Partial Public NotInheritable Class DendroFrm
                 ' first 1/1, second 0/1, third 0/0. SetLabelTypes is called after both values are
                 ' set so it sees the new pair.
                 Select Case RadioName
-                    Case GetFourthRadio().Name
+                    Case FourthRadio.Name
                         _dendro.PlotData.Orientation = 1
                         _dendro.Dendro.DistanceDirection = 0
                         DendrogramRenderer.SetLabelTypes(_dendro)
-                    Case GetFirstRadio().Name
+                    Case FirstRadio.Name
                         _dendro.PlotData.Orientation = 1
                         _dendro.Dendro.DistanceDirection = 1
                         DendrogramRenderer.SetLabelTypes(_dendro)
-                    Case GetSecondRadio().Name
+                    Case SecondRadio.Name
                         _dendro.PlotData.Orientation = 0
                         _dendro.Dendro.DistanceDirection = 1
                         DendrogramRenderer.SetLabelTypes(_dendro)
-                    Case GetThirdRadio().Name
+                    Case ThirdRadio.Name
                         _dendro.PlotData.Orientation = 0
                         _dendro.Dendro.DistanceDirection = 0
                         DendrogramRenderer.SetLabelTypes(_dendro)
@@ -53,63 +53,63 @@ Partial Public NotInheritable Class DendroFrm
             ComboName = (CType(sender, ComboBox)).Name
 
             Select Case ComboName
-                Case GetComboBox2().Name
-                    _dendro.Legend.VLabColorSource = GetComboBox2().SelectedIndex
+                Case ComboBox2.Name
+                    _dendro.Legend.VLabColorSource = ComboBox2.SelectedIndex
 
-                Case GetComboBoxTwo().Name
-                    _dendro.Legend.VLabWidthSource = GetComboBoxTwo().SelectedIndex
+                Case ComboBoxTwo.Name
+                    _dendro.Legend.VLabWidthSource = ComboBoxTwo.SelectedIndex
 
                     ' Panel nine is usable only while the width source is not index 0.
                     If _dendro.Legend.VLabWidthSource = 0 Then
-                        GetPanelNine().Enabled = False
+                        PanelNine.Enabled = False
                     Else
-                        GetPanelNine().Enabled = True
+                        PanelNine.Enabled = True
                     End If
 
-                Case GetComboBoxOne().Name
-                    _dendro.Legend.SLabColorSource = GetComboBoxOne().SelectedIndex
+                Case ComboBoxOne.Name
+                    _dendro.Legend.SLabColorSource = ComboBoxOne.SelectedIndex
 
-                Case GetActiveOnlyComboBox().Name
-                    _dendro.Legend.ActiveOnlyIfMultiGroups = GetActiveOnlyComboBox().SelectedIndex
+                Case ActiveOnlyComboBox.Name
+                    _dendro.Legend.ActiveOnlyIfMultiGroups = ActiveOnlyComboBox.SelectedIndex
 
-                Case GetComboBoxControl7().Name
-                    _dendro.Legend.EntryDirection = GetComboBoxControl7().SelectedIndex
+                Case ComboBoxControl7.Name
+                    _dendro.Legend.EntryDirection = ComboBoxControl7.SelectedIndex
 
-                Case GetComboBoxControl6().Name
-                    _dendro.Legend.NumColumns = GetComboBoxControl6().SelectedIndex
+                Case ComboBoxControl6.Name
+                    _dendro.Legend.NumColumns = ComboBoxControl6.SelectedIndex
 
-                Case GetComboBox1().Name
-                    _dendro.Legend.GLabColorSource = GetComboBox1().SelectedIndex
+                Case ComboBox1.Name
+                    _dendro.Legend.GLabColorSource = ComboBox1.SelectedIndex
 
-                Case GetComboBoxControl2().Name
-                    _dendro.Legend.GLabUseActualSymSize = GetComboBoxControl2().SelectedIndex
+                Case ComboBoxControl2.Name
+                    _dendro.Legend.GLabUseActualSymSize = ComboBoxControl2.SelectedIndex
 
-                Case GetComboBoxControl3().Name
-                    _dendro.Legend.GLabSymDisplayType = GetComboBoxControl3().SelectedIndex
+                Case ComboBoxControl3.Name
+                    _dendro.Legend.GLabSymDisplayType = ComboBoxControl3.SelectedIndex
 
-                Case GetComboBoxControl5().Name
-                    _dendro.Legend.SLabUseActualSymSize = GetComboBoxControl5().SelectedIndex
+                Case ComboBoxControl5.Name
+                    _dendro.Legend.SLabUseActualSymSize = ComboBoxControl5.SelectedIndex
 
-                Case GetComboBoxControl4().Name
-                    _dendro.Legend.SLabDisplayAsSquares = GetComboBoxControl4().SelectedIndex
+                Case ComboBoxControl4.Name
+                    _dendro.Legend.SLabDisplayAsSquares = ComboBoxControl4.SelectedIndex
 
-                Case GetComboBoxControl1().Name
-                    _dendro.Legend.VertSpacingType = GetComboBoxControl1().SelectedIndex
+                Case ComboBoxControl1.Name
+                    _dendro.Legend.VertSpacingType = ComboBoxControl1.SelectedIndex
 
-                Case GetModeComboBox().Name
+                Case ModeComboBox.Name
                     ' Choosing a link type also sets _dendroLevel to 1.
                     _dendroLevel = 1
                     ' LinkType is one-based against the combo, so index 0 stores LinkType 1 and
                     ' index 2 stores 3.
-                    _dendro.Extents.LinkType = GetModeComboBox().SelectedIndex + 1
+                    _dendro.Extents.LinkType = ModeComboBox.SelectedIndex + 1
 
-                Case GetComboSlot02().Name
+                Case ComboSlot02.Name
                     ' Axis 1 always takes axis 0's log base; only axis 0 has a control for it.
-                    _dendro.Axis(0).LogBaseId = GetComboSlot02().SelectedIndex
+                    _dendro.Axis(0).LogBaseId = ComboSlot02.SelectedIndex
                     _dendro.Axis(1).LogBaseId = _dendro.Axis(0).LogBaseId
 
-                Case GetComboSlot03().Name
-                    _dendro.Axis(0).LogFormat = GetComboSlot03().SelectedIndex
+                Case ComboSlot03.Name
+                    _dendro.Axis(0).LogFormat = ComboSlot03.SelectedIndex
 
                     ' Log format follows the same rule: axis 1 copies axis 0.
                     _dendro.Axis(1).LogFormat = _dendro.Axis(0).LogFormat
@@ -275,62 +275,62 @@ Partial Public NotInheritable Class DendroFrm
         Dim LineButton As RenlevoControls.SplitButton
 
         Select Case ButtonName
-            Case GetSplitAction().Name
+            Case SplitAction.Name
                 ' Each case reads the button through its getter, draws the preview with the
                 ' matching line structure, then hands the button back through its setter.
-                LineButton = GetSplitAction()
+                LineButton = SplitAction
                 Call PlotRenderer3.DrawLinePreview(ID, LineButton, _dendro.Dendro.NonClusterLine)
-                SetSplitAction(LineButton)
+                SplitAction = LineButton
 
-            Case GetBackgroundFrameButton().Name
-                LineButton = GetBackgroundFrameButton()
+            Case BackgroundFrameButton.Name
+                LineButton = BackgroundFrameButton
                 Call PlotRenderer3.DrawLinePreview(ID, LineButton, _dendro.PlotData.BackgroundFrame)
-                SetBackgroundFrameButton(LineButton)
+                BackgroundFrameButton = LineButton
 
-            Case GetSplitButton01().Name
-                LineButton = GetSplitButton01()
+            Case SplitButton01.Name
+                LineButton = SplitButton01
                 Call PlotRenderer3.DrawLinePreview(ID, LineButton, _dendro.Axis(0).Line)
-                SetSplitButton01(LineButton)
+                SplitButton01 = LineButton
 
-            Case GetSplitButton10().Name
-                LineButton = GetSplitButton10()
+            Case SplitButton10.Name
+                LineButton = SplitButton10
                 Call PlotRenderer3.DrawLinePreview(ID, LineButton, _dendro.Axis(1).Line)
-                SetSplitButton10(LineButton)
+                SplitButton10 = LineButton
 
-            Case GetSplitButton11().Name
-                LineButton = GetSplitButton11()
+            Case SplitButton11.Name
+                LineButton = SplitButton11
                 Call PlotRenderer3.DrawLinePreview(ID, LineButton, _dendro.Axis(2).Line)
-                SetSplitButton11(LineButton)
+                SplitButton11 = LineButton
 
-            Case GetSplitButton02().Name
-                LineButton = GetSplitButton02()
+            Case SplitButton02.Name
+                LineButton = SplitButton02
                 Call PlotRenderer3.DrawLinePreview(ID, LineButton, _dendro.Axis(3).Line)
-                SetSplitButton02(LineButton)
+                SplitButton02 = LineButton
 
-            Case GetPrimarySplitButton().Name
-                LineButton = GetPrimarySplitButton()
+            Case PrimarySplitButton.Name
+                LineButton = PrimarySplitButton
                 Call PlotRenderer3.DrawLinePreview(ID, LineButton, _dendro.Legend.Frame)
-                SetPrimarySplitButton(LineButton)
+                PrimarySplitButton = LineButton
 
-            Case GetSplitButton06().Name
-                LineButton = GetSplitButton06()
+            Case SplitButton06.Name
+                LineButton = SplitButton06
                 Call PlotRenderer3.DrawLinePreview(ID, LineButton, _dendro.Axis(0).GridMajor.Line)
-                SetSplitButton06(LineButton)
+                SplitButton06 = LineButton
                 ' Only axis 0's major grid line has a control here; axis 1 is then given a clone
                 ' of it so both axes match.
                 _dendro.Axis(1).GridMajor.Line = CType(_dendro.Axis(0).GridMajor.Line.Clone, LegendStructures.LineGroupsStructure)
 
-            Case GetSplitButton05().Name
-                LineButton = GetSplitButton05()
+            Case SplitButton05.Name
+                LineButton = SplitButton05
                 Call PlotRenderer3.DrawLinePreview(ID, LineButton, _dendro.Axis(0).GridMinor.Line)
-                SetSplitButton05(LineButton)
+                SplitButton05 = LineButton
                 ' Minor grid lines follow the same rule: axis 1 takes a clone of axis 0.
                 _dendro.Axis(1).GridMinor.Line = CType(_dendro.Axis(0).GridMinor.Line.Clone, LegendStructures.LineGroupsStructure)
 
-            Case GetSplitButton09().Name
-                LineButton = GetSplitButton09()
+            Case SplitButton09.Name
+                LineButton = SplitButton09
                 Call PlotRenderer3.DrawLinePreview(ID, LineButton, _dendro.Axis(3).GridMajor.Line)
-                SetSplitButton09(LineButton)
+                SplitButton09 = LineButton
                 ' For the other pair the direction is reversed: axis 3 is edited and axis 2 takes
                 ' a clone of it.
                 _dendro.Axis(2).GridMajor.Line = CType(_dendro.Axis(3).GridMajor.Line.Clone, LegendStructures.LineGroupsStructure)
@@ -340,32 +340,32 @@ Partial Public NotInheritable Class DendroFrm
                 Call PlotRenderer3.DrawLinePreview(ID, OptionsSplitButton, _dendro.Axis(3).GridMinor.Line)
                 _dendro.Axis(2).GridMinor.Line = CType(_dendro.Axis(3).GridMinor.Line.Clone, LegendStructures.LineGroupsStructure)
 
-            Case GetSplitButton04().Name
-                LineButton = GetSplitButton04()
+            Case SplitButton04.Name
+                LineButton = SplitButton04
                 Call PlotRenderer3.DrawLinePreview(ID, LineButton, _dendro.GridLine1(1).Line)
-                SetSplitButton04(LineButton)
+                SplitButton04 = LineButton
 
-            Case GetSplitButton03().Name
-                LineButton = GetSplitButton03()
+            Case SplitButton03.Name
+                LineButton = SplitButton03
                 Call PlotRenderer3.DrawLinePreview(ID, LineButton, _dendro.GridLine2(1).Line)
-                SetSplitButton03(LineButton)
+                SplitButton03 = LineButton
 
-            Case GetSplitButton08().Name
-                LineButton = GetSplitButton08()
+            Case SplitButton08.Name
+                LineButton = SplitButton08
                 Call PlotRenderer3.DrawLinePreview(ID, LineButton, _dendro.GridLine1(0).Line)
-                SetSplitButton08(LineButton)
+                SplitButton08 = LineButton
 
-            Case GetSplitButton07().Name
-                LineButton = GetSplitButton07()
+            Case SplitButton07.Name
+                LineButton = SplitButton07
                 Call PlotRenderer3.DrawLinePreview(ID, LineButton, _dendro.GridLine2(0).Line)
-                SetSplitButton07(LineButton)
+                SplitButton07 = LineButton
 
             Case GetSplitButtonA().Name
                 LineButton = GetSplitButtonA()
                 ' The line index is the selected row of the checked list plus one; with no row
                 ' selected SelectedIndex is -1 and Line(0) is used.
                 Call PlotRenderer3.DrawLinePreview(ID, LineButton, _dendro.Line(CheckedListFourth().SelectedIndex + 1).Line)
-                SetSplitButtonA(LineButton)
+                SplitButtonA = LineButton
 
         End Select
 

@@ -55,15 +55,15 @@ Partial Public NotInheritable Class DendroFrm
         ' Only counts 3 and 5 drive controls: GetButtonSlot01 follows major items on axes 0/1,
         ' GetButtonSlot04 follows minor items on those axes.
         If _dendroCount3 = 0 Then
-            GetButtonSlot01.Enabled = False
+            ButtonSlot01.Enabled = False
         Else
-            GetButtonSlot01.Enabled = True
+            ButtonSlot01.Enabled = True
         End If
 
         If _dendroCount5 = 0 Then
-            GetButtonSlot04.Enabled = False
+            ButtonSlot04.Enabled = False
         Else
-            GetButtonSlot04.Enabled = True
+            ButtonSlot04.Enabled = True
         End If
 
     End Sub

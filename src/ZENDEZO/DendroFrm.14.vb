@@ -343,18 +343,18 @@ Partial Public NotInheritable Class DendroFrm
         With _dendro.Legend.GLab(labNum)
             If show = False Then
                 .Show = 0
-                GetPanel102().Enabled = False
+                Panel102.Enabled = False
             Else
                 .Show = 1
-                GetPanel102().Enabled = True
+                Panel102.Enabled = True
             End If
 
-            If .CustomFont = 0 Then GetCheckBox2().Checked = False Else GetCheckBox2().Checked = True
-            If .CustomLabel = 0 Then GetCheckBox1().Checked = False Else GetCheckBox1().Checked = True
-            If .CustomLayout = 0 Then GetCheckBox3().Checked = False Else GetCheckBox3().Checked = True
+            If .CustomFont = 0 Then CheckBox2.Checked = False Else CheckBox2.Checked = True
+            If .CustomLabel = 0 Then CheckBox1.Checked = False Else CheckBox1.Checked = True
+            If .CustomLayout = 0 Then CheckBox3.Checked = False Else CheckBox3.Checked = True
             If .CustomTitle = 0 Then CheckBoxFifth().Checked = False Else CheckBoxFifth().Checked = True
-            If .CustomSize = 0 Then GetCheckBoxControl1().Checked = False Else GetCheckBoxControl1().Checked = True
-            If .NewColumn = 0 Then GetCheckBoxControl6().Checked = False Else GetCheckBoxControl6().Checked = True
+            If .CustomSize = 0 Then CheckBoxControl1.Checked = False Else CheckBoxControl1.Checked = True
+            If .NewColumn = 0 Then CheckBoxControl6.Checked = False Else CheckBoxControl6.Checked = True
             If .ShowVertSpace = 0 Then CheckBoxSecond().Checked = False Else CheckBoxSecond().Checked = True
 
             GetTextBox6().Text = .TxT.Text
@@ -390,7 +390,7 @@ Partial Public NotInheritable Class DendroFrm
             ' passed back through SetSplitButtonA.
             Dim lineButton As RenlevoControls.SplitButton = GetSplitButtonA()
             PlotRenderer3.DrawLinePreview(0, lineButton, .Line)
-            SetSplitButtonA(lineButton)
+            SplitButtonA = lineButton
             PopulateVerticalLabelList(_dendro.NumLines - 1)
             SetupColors()
             SetupSizes()

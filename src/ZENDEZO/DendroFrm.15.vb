@@ -27,13 +27,13 @@ Partial Public NotInheritable Class DendroFrm
 
                 ' Any nonzero flag counts as on.
                 If .CustomFont = 0 Then
-                    GetCheckBoxFour().Checked = False
-                Else : GetCheckBoxFour().Checked = True
+                    CheckBoxFour.Checked = False
+                Else : CheckBoxFour.Checked = True
                 End If
 
                 If .CustomLayout = 0 Then
-                    GetCheckBoxThree().Checked = False
-                Else : GetCheckBoxThree().Checked = True
+                    CheckBoxThree.Checked = False
+                Else : CheckBoxThree.Checked = True
                 End If
 
                 If .CustomTitle = 0 Then
@@ -42,18 +42,18 @@ Partial Public NotInheritable Class DendroFrm
                 End If
 
                 If .CustomWidth = 0 Then
-                    GetCheckBoxTwo().Checked = False
-                Else : GetCheckBoxTwo().Checked = True
+                    CheckBoxTwo.Checked = False
+                Else : CheckBoxTwo.Checked = True
                 End If
 
                 If .CustomLength = 0 Then
-                    GetCheckBoxOne().Checked = False
-                Else : GetCheckBoxOne().Checked = True
+                    CheckBoxOne.Checked = False
+                Else : CheckBoxOne.Checked = True
                 End If
 
                 If .NewColumn = 0 Then
-                    GetCheckBoxControl2().Checked = False
-                Else : GetCheckBoxControl2().Checked = True
+                    CheckBoxControl2.Checked = False
+                Else : CheckBoxControl2.Checked = True
                 End If
 
                 If .ShowVertSpace = 0 Then
@@ -89,13 +89,13 @@ Partial Public NotInheritable Class DendroFrm
                 End If
 
                 If .CustomFont = 0 Then
-                    GetCheckBoxSix().Checked = False
-                Else : GetCheckBoxSix().Checked = True
+                    CheckBoxSix.Checked = False
+                Else : CheckBoxSix.Checked = True
                 End If
 
                 If .CustomLayout = 0 Then
-                    GetCheckBoxFive().Checked = False
-                Else : GetCheckBoxFive().Checked = True
+                    CheckBoxFive.Checked = False
+                Else : CheckBoxFive.Checked = True
                 End If
 
                 If .CustomTitle = 0 Then
@@ -104,8 +104,8 @@ Partial Public NotInheritable Class DendroFrm
                 End If
 
                 If .CustomSize = 0 Then
-                    GetCheckBoxControl5().Checked = False
-                Else : GetCheckBoxControl5().Checked = True
+                    CheckBoxControl5.Checked = False
+                Else : CheckBoxControl5.Checked = True
                 End If
 
                 GetTextBoxTwo().Text = .TxT.Text
@@ -120,8 +120,8 @@ Partial Public NotInheritable Class DendroFrm
                 End If
 
                 If .NewColumn = 0 Then
-                    GetCheckBoxControl3().Checked = False
-                Else : GetCheckBoxControl3().Checked = True
+                    CheckBoxControl3.Checked = False
+                Else : CheckBoxControl3.Checked = True
                 End If
 
                 If .ShowVertSpace = 0 Then
@@ -152,15 +152,15 @@ Partial Public NotInheritable Class DendroFrm
             ' panel's enabled state follows Active.
             GetTextBox5().Text = .LocationX
             GetTextBox4().Text = .LocationY
-            Reporting.PlotFormFactory.DrawSymbolImage(3, _dendro.ExtraSymbols.Group(I), GetSplitButton1().Image)
+            Reporting.PlotFormFactory.DrawSymbolImage(3, _dendro.ExtraSymbols.Group(I), SplitButton1.Image)
         End With
     End Sub
 
     Private Sub ApplyLabels()
-        GetCheckBoxControl4().Text = Reporting.StringTable.ReadString(147762)
-        GetHeadingUnderline3().LabelText = Reporting.StringTable.ReadString(153880)
-        GetHeadingUnderline2().LabelText = Reporting.StringTable.ReadString(147809)
-        GetTabPageB().Text = Reporting.StringTable.ReadString(153911)
+        CheckBoxControl4.Text = Reporting.StringTable.ReadString(147762)
+        HeadingUnderline3.LabelText = Reporting.StringTable.ReadString(153880)
+        headingUnderline2.LabelText = Reporting.StringTable.ReadString(147809)
+        TabPageB.Text = Reporting.StringTable.ReadString(153911)
     End Sub
 
 End Class

@@ -162,13 +162,13 @@ Namespace ZENDEZO
                     _dendro.Axis(1).Scale = GetComboSlot01.SelectedIndex + 1
                     Select Case _dendro.Axis(1).Scale
                         Case 1
-                            GetPanelSlot03.Enabled = False
-                            GetCancelButton.Enabled = True
-                            GetOkButton.Enabled = True
+                            PanelSlot03.Enabled = False
+                            CancelButton.Enabled = True
+                            OkButton.Enabled = True
                         Case 2
-                            GetPanelSlot03.Enabled = True
-                            GetCancelButton.Enabled = False
-                            GetOkButton.Enabled = False
+                            PanelSlot03.Enabled = True
+                            CancelButton.Enabled = False
+                            OkButton.Enabled = False
                         Case Else
                     End Select
                 Case 2
@@ -373,7 +373,7 @@ Namespace ZENDEZO
             ' Simulated left click that selects the starting tab. _orangeButton must already be
             ' set, because the handler dereferences it. If it is already this button, nothing
             ' changes.
-            TabButtonMouseDown(GetButtonOrange03, New MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
+            TabButtonMouseDown(ButtonOrange03, New MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
 
         End Sub
 

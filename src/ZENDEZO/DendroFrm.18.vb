@@ -16,7 +16,7 @@ Partial Public NotInheritable Class DendroFrm
                                     ' heading-line height above this button's top counts as the
                                     ' neighbour. The first match in the panel's control order
                                     ' wins.
-                                    If ctl.Bottom <= _orangeButton.Top And ctl.Bottom >= (_orangeButton.Top - GetHeadingLabelLine().Height) Then
+                                    If ctl.Bottom <= _orangeButton.Top And ctl.Bottom >= (_orangeButton.Top - HeadingLabelLine.Height) Then
                                         ' A single synthetic left click selects the button through
                                         ' the same path a mouse click takes.
                                         SelectOrangeButton(ctl, New MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
@@ -30,7 +30,7 @@ Partial Public NotInheritable Class DendroFrm
                         For Each ctl As Control In ContentPanel.Controls
                             If ctl IsNot _orangeButton And ctl.Visible Then
                                 If TypeOf ctl Is RENLEVO1.ButtonOrange Then
-                                    If ctl.Top >= _orangeButton.Bottom And ctl.Top <= (_orangeButton.Bottom + GetHeadingLabelLine().Height) Then
+                                    If ctl.Top >= _orangeButton.Bottom And ctl.Top <= (_orangeButton.Bottom + HeadingLabelLine.Height) Then
                                         SelectOrangeButton(ctl, New MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
                                         ctl.Focus()
                                         Exit For
@@ -122,9 +122,9 @@ Partial Public NotInheritable Class DendroFrm
         ' Types 0 and 1 store the checkbox into IsPrinting, type 2 into IsSaved, and any other
         ' type stores nothing.
         If DendroInput.SPL.GraphicsInitType = 0 OrElse DendroInput.SPL.GraphicsInitType = 1 Then
-            Reporting.GlobalSettings.IsPrinting = GetAutoCheckBox().Checked
+            Reporting.GlobalSettings.IsPrinting = AutoCheckBox.Checked
         ElseIf DendroInput.SPL.GraphicsInitType = 2 Then
-            Reporting.GlobalSettings.IsSaved = GetAutoCheckBox().Checked
+            Reporting.GlobalSettings.IsSaved = AutoCheckBox.Checked
         End If
     End Sub
 End Class

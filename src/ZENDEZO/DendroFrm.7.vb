@@ -18,125 +18,125 @@ Partial Public NotInheritable Class DendroFrm
 			TheName = CType(eventSender, System.Windows.Forms.ComboBox).Name
 			
 			Select Case TheName
-				Case GetComboBoxNc8().Name
-					_dendro.Axis(0).Label.Text = GetComboBoxNc8().Text
+				Case ComboBoxNc8.Name
+					_dendro.Axis(0).Label.Text = ComboBoxNc8.Text
 					
-				Case GetComboBox02().Name
-					_dendro.Axis(1).Label.Text = GetComboBox02().Text
+				Case ComboBox02.Name
+					_dendro.Axis(1).Label.Text = ComboBox02.Text
 					
-				Case GetComboBoxNc9().Name
-					_dendro.Axis(2).Label.Text = GetComboBoxNc9().Text
+				Case ComboBoxNc9.Name
+					_dendro.Axis(2).Label.Text = ComboBoxNc9.Text
 					
-				Case GetComboBox01().Name
-					_dendro.Axis(3).Label.Text = GetComboBox01().Text
+				Case ComboBox01.Name
+					_dendro.Axis(3).Label.Text = ComboBox01.Text
 					
-				Case GetComboBoxNc7().Name
+				Case ComboBoxNC7.Name
 					With _dendro.Labs.Title1(2)
-						.Text = GetComboBoxNc7().Text
+						.Text = ComboBoxNC7.Text
 					End With
-				Case GetComboBoxNc6().Name
+				Case ComboBoxNC6.Name
 					With _dendro.Labs.Title2(2)
-						.Text = GetComboBoxNc6().Text
+						.Text = ComboBoxNC6.Text
 					End With
-				Case GetComboBoxNc5().Name
+				Case ComboBoxNC5.Name
 					With _dendro.Labs.Title1(3)
-						.Text = GetComboBoxNc5().Text
+						.Text = ComboBoxNC5.Text
 					End With
-				Case GetComboBoxNc4().Name
+				Case ComboBoxNC4.Name
 					With _dendro.Labs.Title2(3)
-						.Text = GetComboBoxNc4().Text
+						.Text = ComboBoxNC4.Text
 					End With
-				Case GetNcComboBox04().Name
+				Case NcComboBox04.Name
 					With _dendro.Labs.Title1(0)
-						.Text = GetNcComboBox04().Text
+						.Text = NcComboBox04.Text
 					End With
-				Case GetNcComboBox03().Name
+				Case NcComboBox03.Name
 					With _dendro.Labs.Title2(0)
-						.Text = GetNcComboBox03().Text
+						.Text = NcComboBox03.Text
 					End With
-				Case GetNcComboBox02().Name
+				Case NcComboBox02.Name
 					With _dendro.Labs.Title1(1)
-						.Text = GetNcComboBox02().Text
+						.Text = NcComboBox02.Text
 					End With
-				Case GetNcComboBox01().Name
+				Case NcComboBox01.Name
 					With _dendro.Labs.Title2(1)
-						.Text = GetNcComboBox01().Text
+						.Text = NcComboBox01.Text
 					End With
-				Case GetComboBoxNc3().Name
-					_dendro.Legend.Label.Text = GetComboBoxNc3().Text
-				Case GetComboBoxControl8().Name
-					_dendro.Legend.Label2.Text = GetComboBoxControl8().Text
-				Case GetComboSlot06().Name
+				Case ComboBoxNc3.Name
+					_dendro.Legend.Label.Text = ComboBoxNc3.Text
+				Case ComboBoxControl8.Name
+					_dendro.Legend.Label2.Text = ComboBoxControl8.Text
+				Case ComboSlot06.Name
 					' Axes 0 and 1 share one MaxHold. Axis 0 takes the typed text and axis 1
 					' copies it, and the other bounds and reference lines below pair up the same
 					' way.
-					_dendro.Axis(0).Ref.MaxHold = GetComboSlot06().Text
+					_dendro.Axis(0).Ref.MaxHold = ComboSlot06.Text
 					_dendro.Axis(1).Ref.MaxHold = _dendro.Axis(0).Ref.MaxHold
-				Case GetComboSlot07().Name
-					_dendro.Axis(0).Ref.MinHold = GetComboSlot07().Text
+				Case ComboSlot07.Name
+					_dendro.Axis(0).Ref.MinHold = ComboSlot07.Text
 					_dendro.Axis(1).Ref.MinHold = _dendro.Axis(0).Ref.MinHold
-				Case GetComboSlot04().Name
+				Case ComboSlot04.Name
 					' For the other pair, axis 3 takes the typed text and axis 2 copies it.
-					_dendro.Axis(3).Ref.MaxHold = GetComboSlot04().Text
+					_dendro.Axis(3).Ref.MaxHold = ComboSlot04.Text
 					_dendro.Axis(2).Ref.MaxHold = _dendro.Axis(3).Ref.MaxHold
-				Case GetComboSlot05().Name
-					_dendro.Axis(3).Ref.MinHold = GetComboSlot05().Text
+				Case ComboSlot05.Name
+					_dendro.Axis(3).Ref.MinHold = ComboSlot05.Text
 					_dendro.Axis(2).Ref.MinHold = _dendro.Axis(3).Ref.MinHold
-				Case GetMaxOS().Name
-					_dendro.Axis(0).Ref.MaxLineStr = GetMaxOS().Text
+				Case MaxOS.Name
+					_dendro.Axis(0).Ref.MaxLineStr = MaxOS.Text
 					_dendro.Axis(1).Ref.MaxLineStr = _dendro.Axis(0).Ref.MaxLineStr
-				Case GetMinOS().Name
-					_dendro.Axis(0).Ref.MinLineStr = GetMinOS().Text
+				Case MinOS.Name
+					_dendro.Axis(0).Ref.MinLineStr = MinOS.Text
 					_dendro.Axis(1).Ref.MinLineStr = _dendro.Axis(0).Ref.MinLineStr
-				Case GetComboSlot08().Name
-					_dendro.Axis(3).Ref.MaxLineStr = GetComboSlot08().Text
+				Case ComboSlot08.Name
+					_dendro.Axis(3).Ref.MaxLineStr = ComboSlot08.Text
 					_dendro.Axis(2).Ref.MaxLineStr = _dendro.Axis(3).Ref.MaxLineStr
-				Case GetComboSlot09().Name
-					_dendro.Axis(3).Ref.MinLineStr = GetComboSlot09().Text
+				Case ComboSlot09.Name
+					_dendro.Axis(3).Ref.MinLineStr = ComboSlot09.Text
 					_dendro.Axis(2).Ref.MinLineStr = _dendro.Axis(3).Ref.MinLineStr
-				Case GetAxisCrossCombo3().Name
+				Case AxisCrossCombo3.Name
 					With _dendro.Axis(3)
-						.CrossesAxis = GetAxisCrossCombo3().Text
+						.CrossesAxis = AxisCrossCombo3.Text
 					End With
 					
-				Case GetAxisCrossCombo2().Name
+				Case AxisCrossCombo2.Name
 					With _dendro.Axis(2)
-						.CrossesAxis = GetAxisCrossCombo2().Text
+						.CrossesAxis = AxisCrossCombo2.Text
 					End With
-				Case GetAxisCrossCombo0().Name
+				Case AxisCrossCombo0.Name
 					With _dendro.Axis(0)
-						.CrossesAxis = GetAxisCrossCombo0().Text
+						.CrossesAxis = AxisCrossCombo0.Text
 					End With
-				Case GetAxisCrossCombo1().Name
+				Case AxisCrossCombo1.Name
 					With _dendro.Axis(1)
-						.CrossesAxis = GetAxisCrossCombo1().Text
+						.CrossesAxis = AxisCrossCombo1.Text
 					End With
-				Case GetLine1T1().Name
+				Case Line1T1.Name
 					With _dendro.GridLine1(0)
-						.Txt = GetLine1T1().Text
+						.Txt = Line1T1.Text
 					End With
 					' Every grid-line text edit rebuilds the extra lines from all four grid lines,
 					' then SetExtras runs on the rebuilt set. The rebuild must come first.
 					Reporting.PlotFormFactory.BuildExtraLines(_dendro.NumExtraLines, _dendro.ExtraLines, _dendro.ExtraLineAddEnds, _dendro.GridLine1(0), _dendro.GridLine2(0), _dendro.GridLine1(1), _dendro.GridLine2(1))
 					SetExtras()
 
-				Case GetLine1T2().Name
+				Case Line1T2.Name
 					With _dendro.GridLine2(0)
-						.Txt = GetLine1T2().Text
+						.Txt = Line1T2.Text
 					End With
 					Reporting.PlotFormFactory.BuildExtraLines(_dendro.NumExtraLines, _dendro.ExtraLines, _dendro.ExtraLineAddEnds, _dendro.GridLine1(0), _dendro.GridLine2(0), _dendro.GridLine1(1), _dendro.GridLine2(1))
 					SetExtras()
 
-				Case GetLine2T1().Name
+				Case Line2T1.Name
 					With _dendro.GridLine1(1)
-						.Txt = GetLine2T1().Text
+						.Txt = Line2T1.Text
 					End With
 					Reporting.PlotFormFactory.BuildExtraLines(_dendro.NumExtraLines, _dendro.ExtraLines, _dendro.ExtraLineAddEnds, _dendro.GridLine1(0), _dendro.GridLine2(0), _dendro.GridLine1(1), _dendro.GridLine2(1))
 					SetExtras()
 
-				Case GetLine2T2().Name
+				Case Line2T2.Name
 					With _dendro.GridLine2(1)
-						.Txt = GetLine2T2().Text
+						.Txt = Line2T2.Text
 					End With
 					Reporting.PlotFormFactory.BuildExtraLines(_dendro.NumExtraLines, _dendro.ExtraLines, _dendro.ExtraLineAddEnds, _dendro.GridLine1(0), _dendro.GridLine2(0), _dendro.GridLine1(1), _dendro.GridLine2(1))
 					SetExtras()

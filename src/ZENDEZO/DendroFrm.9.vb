@@ -33,59 +33,59 @@ Partial Public NotInheritable Class DendroFrm
                     _dendro.Labs.Comments(CheckedListSixth().SelectedIndex + 1).ShiftH(LayType) = GetSpinBox3().Value
 
 
-                Case GetMaxValueSpinBox().Name
-                    _dendro.PlotData.DataWidth = GetMaxValueSpinBox().Value
-                Case GetStepSpinBox().Name
-                    _dendro.PlotData.DataHeight = GetStepSpinBox().Value
+                Case MaxValueSpinBox.Name
+                    _dendro.PlotData.DataWidth = MaxValueSpinBox.Value
+                Case StepSpinBox.Name
+                    _dendro.PlotData.DataHeight = StepSpinBox.Value
 
-                Case GetSpinBoxControl8().Name
+                Case SpinBoxControl8.Name
                     ' MarginInside, Margin and PlotData.Margin are four-slot arrays indexed 0 to
                     ' 3.
-                    _dendro.Legend.MarginInside(CInt(0)) = GetSpinBoxControl8().Value
-                Case GetSpinBoxControl7().Name
-                    _dendro.Legend.MarginInside(CInt(1)) = GetSpinBoxControl7().Value
-                Case GetSpinBoxControl6().Name
-                    _dendro.Legend.MarginInside(CInt(2)) = GetSpinBoxControl6().Value
-                Case GetSpinBoxControl5().Name
-                    _dendro.Legend.MarginInside(CInt(3)) = GetSpinBoxControl5().Value
+                    _dendro.Legend.MarginInside(CInt(0)) = SpinBoxControl8.Value
+                Case SpinBoxControl7.Name
+                    _dendro.Legend.MarginInside(CInt(1)) = SpinBoxControl7.Value
+                Case SpinBoxControl6.Name
+                    _dendro.Legend.MarginInside(CInt(2)) = SpinBoxControl6.Value
+                Case SpinBoxControl5.Name
+                    _dendro.Legend.MarginInside(CInt(3)) = SpinBoxControl5.Value
 
-                Case GetSpinBoxControl4().Name
-                    _dendro.Legend.MarginInsideBetweenColumns = GetSpinBoxControl4().Value
+                Case SpinBoxControl4.Name
+                    _dendro.Legend.MarginInsideBetweenColumns = SpinBoxControl4.Value
 
                 Case SpinBoxFourth().Name
                     _dendro.Legend.MarginBetweenRowSections = SpinBoxFourth().Value
 
-                Case GetSpinBoxControl11().Name
-                    _dendro.Legend.MarginInsideBetweenSymText = GetSpinBoxControl11().Value
+                Case SpinBoxControl11.Name
+                    _dendro.Legend.MarginInsideBetweenSymText = SpinBoxControl11.Value
 
-                Case GetLeafSpacingSpinBox().Name
-                    _dendro.Legend.Margin(CInt(0)) = GetLeafSpacingSpinBox().Value
-                Case GetSpinBoxControl1().Name
-                    _dendro.Legend.Margin(CInt(1)) = GetSpinBoxControl1().Value
-                Case GetSpinBoxControl2().Name
-                    _dendro.Legend.Margin(CInt(2)) = GetSpinBoxControl2().Value
-                Case GetSpinBoxControl3().Name
-                    _dendro.Legend.Margin(CInt(3)) = GetSpinBoxControl3().Value
+                Case LeafSpacingSpinBox.Name
+                    _dendro.Legend.Margin(CInt(0)) = LeafSpacingSpinBox.Value
+                Case SpinBoxControl1.Name
+                    _dendro.Legend.Margin(CInt(1)) = SpinBoxControl1.Value
+                Case SpinBoxControl2.Name
+                    _dendro.Legend.Margin(CInt(2)) = SpinBoxControl2.Value
+                Case SpinBoxControl3.Name
+                    _dendro.Legend.Margin(CInt(3)) = SpinBoxControl3.Value
 
-                Case GetSpinBoxFive().Name
-                    _dendro.Legend.SpacingAfter = GetSpinBoxFive().Value
-                Case GetSpinBoxSix().Name
-                    _dendro.Legend.SpacingBefore = GetSpinBoxSix().Value
+                Case SpinBoxFive.Name
+                    _dendro.Legend.SpacingAfter = SpinBoxFive.Value
+                Case SpinBoxSix.Name
+                    _dendro.Legend.SpacingBefore = SpinBoxSix.Value
 
-                Case GetMinValueSpinBox().Name
-                    _dendro.Legend.ShiftV = GetMinValueSpinBox().Value
-                Case GetScaleSpinBox().Name
-                    _dendro.Legend.ShiftH = GetScaleSpinBox().Value
+                Case MinValueSpinBox.Name
+                    _dendro.Legend.ShiftV = MinValueSpinBox.Value
+                Case ScaleSpinBox.Name
+                    _dendro.Legend.ShiftH = ScaleSpinBox.Value
 
-                Case GetSpinBoxControl10().Name
-                    _dendro.Legend.SLab(CInt(0)).SymbolSize = GetSpinBoxControl10().Value
+                Case SpinBoxControl10.Name
+                    _dendro.Legend.SLab(CInt(0)).SymbolSize = SpinBoxControl10.Value
                 Case GetSpinBoxControl9().Name
                     ' The list position is mapped through _dendroOrderC before indexing SLab. For
                     ' example, selected row 2 uses SLab(_dendroOrderC(3)). Slot 0 is written only
                     ' by GetSpinBoxControl10.
                     _dendro.Legend.SLab(_dendroOrderC(CheckedListFirst().SelectedIndex + 1)).SymbolSize = GetSpinBoxControl9().Value
-                Case GetSpinBox4().Name
-                    _dendro.Legend.GLab(CInt(0)).SymbolSize = GetSpinBox4().Value
+                Case SpinBox4.Name
+                    _dendro.Legend.GLab(CInt(0)).SymbolSize = SpinBox4.Value
                 Case GetSpinBoxB().Name
                     ' Group rows go through Legend.GroupOrder. GLab(0) is set separately by
                     ' GetSpinBox4.
@@ -104,52 +104,52 @@ Partial Public NotInheritable Class DendroFrm
 
                     _dendro.Legend.SLab(_dendroOrderC(CheckedListFirst().SelectedIndex + 1)).VerticalSpace = SpinBoxThird().Value
 
-                Case GetSpinBoxThree().Name
-                    _dendro.Legend.VLab(CInt(0)).Width = GetSpinBoxThree().Value
+                Case SpinBoxThree.Name
+                    _dendro.Legend.VLab(CInt(0)).Width = SpinBoxThree.Value
 
                 Case GetSpinBoxTwo().Name
                     _dendro.Legend.VLab(_vLabIndexes(CheckedListSecond().SelectedIndex + 1)).Width = GetSpinBoxTwo().Value
 
-                Case GetSpinBoxFour().Name
-                    _dendro.Legend.VLab(CInt(0)).Length = GetSpinBoxFour().Value
+                Case SpinBoxFour.Name
+                    _dendro.Legend.VLab(CInt(0)).Length = SpinBoxFour.Value
 
                 Case GetSpinBoxOne().Name
                     _dendro.Legend.VLab(_vLabIndexes(CheckedListSecond().SelectedIndex + 1)).Length = GetSpinBoxOne().Value
 
-                Case GetNcSpinBox01().Name
+                Case NcSpinBox01.Name
                     ' The box numbers do not follow the slot order: 04 sets 0, 03 sets 1, 01 sets
                     ' 2, 02 sets 3.
-                    _dendro.PlotData.Margin(CInt(2)) = GetNcSpinBox01().Value
+                    _dendro.PlotData.Margin(CInt(2)) = NcSpinBox01.Value
 
-                Case GetNcSpinBox02().Name
-                    _dendro.PlotData.Margin(CInt(3)) = GetNcSpinBox02().Value
+                Case NcSpinBox02.Name
+                    _dendro.PlotData.Margin(CInt(3)) = NcSpinBox02.Value
 
-                Case GetNcSpinBox04().Name
-                    _dendro.PlotData.Margin(CInt(0)) = GetNcSpinBox04().Value
+                Case NcSpinBox04.Name
+                    _dendro.PlotData.Margin(CInt(0)) = NcSpinBox04.Value
 
-                Case GetNcSpinBox03().Name
-                    _dendro.PlotData.Margin(CInt(1)) = GetNcSpinBox03().Value
+                Case NcSpinBox03.Name
+                    _dendro.PlotData.Margin(CInt(1)) = NcSpinBox03.Value
 
-                Case GetCountSpinBox().Name
-                    _dendro.Dendro.NonClusterTransparency = GetCountSpinBox().Value
+                Case CountSpinBox.Name
+                    _dendro.Dendro.NonClusterTransparency = CountSpinBox.Value
 
-                Case GetSpinBoxNC03().Name
-                    _dendro.PlotData.BackgroundTransparency = GetSpinBoxNC03().Value
-                Case GetSpinBoxNC01().Name
-                    _dendro.PlotData.InteriorTransparency = GetSpinBoxNC01().Value
+                Case SpinBoxNC03.Name
+                    _dendro.PlotData.BackgroundTransparency = SpinBoxNC03.Value
+                Case SpinBoxNC01.Name
+                    _dendro.PlotData.InteriorTransparency = SpinBoxNC01.Value
 
-                Case GetDepthSpinBox().Name
-                    _dendro.Legend.Transparency = GetDepthSpinBox().Value
+                Case DepthSpinBox.Name
+                    _dendro.Legend.Transparency = DepthSpinBox.Value
 
                 ' get_DepthSpinBox is a different control from GetDepthSpinBox above. Only the two
                 ' Extents changes set _dendroLevel to 1; every other change leaves it unchanged.
-                Case get_DepthSpinBox().Name
+                Case DepthSpinBox.Name
                     _dendroLevel = 1
-                    _dendro.Extents.Cutoff = get_DepthSpinBox().Value
+                    _dendro.Extents.Cutoff = DepthSpinBox.Value
 
-                Case GetFontSizeSpinBox().Name
+                Case FontSizeSpinBox.Name
                     _dendroLevel = 1
-                    _dendro.Extents.NumRows = GetFontSizeSpinBox().Value
+                    _dendro.Extents.NumRows = FontSizeSpinBox.Value
 
                 ' Unmatched names change nothing but still fall through to the redraw.
                 Case Else

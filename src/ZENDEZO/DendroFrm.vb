@@ -475,7 +475,6 @@ Partial Public NotInheritable Class DendroFrm
     ''' <summary>
     ''' This separator only draws a divider between menu items and raises no Click.
     ''' </summary>
-    Friend WithEvents _MnuFile_15 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents Menu_File_OK As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Menu_Help As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Menu_Help_Plot As System.Windows.Forms.ToolStripMenuItem
