@@ -36,33 +36,33 @@ Partial Public NotInheritable Class BarChart3DFrm
                 PlotRenderer3.RenderColorButton(i, TempButton, Chart.Legend.Fill.SolidColor)
                 SetSplitButton32(CType(TempButton, SplitButton))
                 'Main Graph Background
-            Case get_SplitButton7().Name
-                TempButton = get_SplitButton7()
+            Case SplitButton7.Name
+                TempButton = SplitButton7
                 ' Wall indexes 0 to 5 follow the order of the six wall buttons; keep both handlers
                 ' in step when adding or moving a wall.
                 PlotRenderer3.RenderColorButton(i, TempButton, Chart.Wall(0).Area.Fill.SolidColor)
-                set_SplitButton7(CType(TempButton, SplitButton))
+                SplitButton7 = CType(TempButton, SplitButton)
 
-            Case get_SplitButton5().Name
-                TempButton = get_SplitButton5()
+            Case SplitButton5.Name
+                TempButton = SplitButton5
                 PlotRenderer3.RenderColorButton(i, TempButton, Chart.Wall(1).Area.Fill.SolidColor)
-                set_SplitButton5(CType(TempButton, SplitButton))
-            Case get_SplitButton3().Name
-                TempButton = get_SplitButton3()
+                SplitButton5 = CType(TempButton, SplitButton)
+            Case SplitButton3.Name
+                TempButton = SplitButton3
                 PlotRenderer3.RenderColorButton(i, TempButton, Chart.Wall(2).Area.Fill.SolidColor)
-                set_SplitButton3(CType(TempButton, SplitButton))
-            Case get_SplitButton1().Name
-                TempButton = get_SplitButton1()
+                SplitButton3 = CType(TempButton, SplitButton)
+            Case SplitButton1.Name
+                TempButton = SplitButton1
                 PlotRenderer3.RenderColorButton(i, TempButton, Chart.Wall(3).Area.Fill.SolidColor)
-                set_SplitButton1(CType(TempButton, SplitButton))
-            Case get_SplitButtonControl02().Name
-                TempButton = get_SplitButtonControl02()
+                SplitButton1 = CType(TempButton, SplitButton)
+            Case SplitButtonControl02.Name
+                TempButton = SplitButtonControl02
                 PlotRenderer3.RenderColorButton(i, TempButton, Chart.Wall(4).Area.Fill.SolidColor)
-                set_SplitButtonControl02(CType(TempButton, SplitButton))
-            Case get_SplitButtonControl04().Name
-                TempButton = get_SplitButtonControl04()
+                SplitButtonControl02 = CType(TempButton, SplitButton)
+            Case SplitButtonControl04.Name
+                TempButton = SplitButtonControl04
                 PlotRenderer3.RenderColorButton(i, TempButton, Chart.Wall(5).Area.Fill.SolidColor)
-                set_SplitButtonControl04(CType(TempButton, SplitButton))
+                SplitButtonControl04 = CType(TempButton, SplitButton)
 
             Case Light_Color_Button().Name
                 TempButton = Light_Color_Button()
@@ -120,36 +120,36 @@ Partial Public NotInheritable Class BarChart3DFrm
                 TempButton = GetSplitButton2()
                 PlotRenderer3.EditColor(TempButton, Chart.PD.InteriorFill.SolidColor, FormType)
                 SetSplitButton2(CType(TempButton, SplitButton))
-            Case get_SplitButton7().Name
+            Case SplitButton7.Name
                 ActiveTopicId = 70
-                TempButton = get_SplitButton7()
+                TempButton = SplitButton7
                 PlotRenderer3.EditColor(TempButton, Chart.Wall(0).Area.Fill.SolidColor, FormType)
-                set_SplitButton7(CType(TempButton, SplitButton))
-            Case get_SplitButton5().Name
+                SplitButton7 = CType(TempButton, SplitButton)
+            Case SplitButton5.Name
                 ActiveTopicId = 71
-                TempButton = get_SplitButton5()
+                TempButton = SplitButton5
                 PlotRenderer3.EditColor(TempButton, Chart.Wall(1).Area.Fill.SolidColor, FormType)
-                set_SplitButton5(CType(TempButton, SplitButton))
-            Case get_SplitButton3().Name
+                SplitButton5 = CType(TempButton, SplitButton)
+            Case SplitButton3.Name
                 ActiveTopicId = 72
-                TempButton = get_SplitButton3()
+                TempButton = SplitButton3
                 PlotRenderer3.EditColor(TempButton, Chart.Wall(2).Area.Fill.SolidColor, FormType)
-                set_SplitButton3(CType(TempButton, SplitButton))
-            Case get_SplitButton1().Name
+                SplitButton3 = CType(TempButton, SplitButton)
+            Case SplitButton1.Name
                 ActiveTopicId = 73
-                TempButton = get_SplitButton1()
+                TempButton = SplitButton1
                 PlotRenderer3.EditColor(TempButton, Chart.Wall(3).Area.Fill.SolidColor, FormType)
-                set_SplitButton1(CType(TempButton, SplitButton))
-            Case get_SplitButtonControl02().Name
+                SplitButton1 = CType(TempButton, SplitButton)
+            Case SplitButtonControl02.Name
                 ActiveTopicId = 74
-                TempButton = get_SplitButtonControl02()
+                TempButton = SplitButtonControl02
                 PlotRenderer3.EditColor(TempButton, Chart.Wall(4).Area.Fill.SolidColor, FormType)
-                set_SplitButtonControl02(CType(TempButton, SplitButton))
-            Case get_SplitButtonControl04().Name
+                SplitButtonControl02 = CType(TempButton, SplitButton)
+            Case SplitButtonControl04.Name
                 ActiveTopicId = 75
-                TempButton = get_SplitButtonControl04()
+                TempButton = SplitButtonControl04
                 PlotRenderer3.EditColor(TempButton, Chart.Wall(5).Area.Fill.SolidColor, FormType)
-                set_SplitButtonControl04(CType(TempButton, SplitButton))
+                SplitButtonControl04 = CType(TempButton, SplitButton)
 
             Case Light_Color_Button().Name
                 ActiveTopicId = 76
@@ -257,17 +257,17 @@ Partial Public NotInheritable Class BarChart3DFrm
         ' Only exactly one factor takes the single-factor headings and hides ComboBox5; every
         ' other count, zero included, takes the Else branch.
         If Chart.NumFactors = 1 Then
-            GetHeadingUnderline38().LabelText = StringTable.ReadString(31207)
-            GetHeadingUnderline39().LabelText = StringTable.ReadString(30546)
+            HeadingUnderline38.LabelText = StringTable.ReadString(31207)
+            HeadingUnderline39.LabelText = StringTable.ReadString(30546)
             GetComboBox5().Visible = False
         Else
-            GetHeadingUnderline38().LabelText = StringTable.ReadString(79352)
-            GetHeadingUnderline39().LabelText = StringTable.ReadString(79383)
+            HeadingUnderline38.LabelText = StringTable.ReadString(79352)
+            HeadingUnderline39.LabelText = StringTable.ReadString(79383)
             GetComboBox5().Visible = True
         End If
-        GetLabelNC41().Text = StringTable.ReadString(30511)
-        GetLabelNC65().Text = StringTable.ReadString(30708)
-        GetLabel180().Text = StringTable.ReadString(30206)
+        LabelNC41.Text = StringTable.ReadString(30511)
+        LabelNC65.Text = StringTable.ReadString(30708)
+        Label180.Text = StringTable.ReadString(30206)
         Dim ColorSourceBox As ComboBoxNC
         ' The bar and dot styles bind different option lists to the same combo, with the selection
         ' taken from GLabColorSource; any other style leaves the combo as it was.

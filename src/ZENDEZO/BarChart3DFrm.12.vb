@@ -57,33 +57,33 @@ Partial Public NotInheritable Class BarChart3DFrm
     ' The locals cbo, chk, ctl, spin, btn, splitBtn and txt are reused for many controls. Each
     ' fetched control is stored back through its setter before the same local is fetched again,
     ' and new bindings must keep that pairing.
-    Dim cbo As ComboBoxNC = GetComboBox1()
+    Dim cbo As ComboBoxNC = ComboBox1
     BindComboBoxIndex(cbo, StringTable.ReadString(79480), Chart.BarShape)
-    SetComboBox14(cbo)
+    ComboBox14 = cbo
     UpdateBarShapeControls()
-    cbo = GetDropDownLineShape()
+    cbo = DropDownLineShape
     BindComboBoxIndex(cbo, StringTable.ReadString(79672), Chart.LineShape)
-    SetDropDownLineShape(cbo)
+    DropDownLineShape = cbo
     UpdateBarOrDotControls()
     BindSpinBox(SpinBoxFirst, Chart.WidthPercent)
     Dim spin As SpinBoxNC = GetSpinBox1()
     BindSpinBox(spin, Chart.DepthPercent)
-    SetSpinBox1(spin)
+    SpinBox1 = spin
     BindCheckBox(CheckBoxSecond, ButtonFourth, Chart.BarS.ShowSymbol)
     BindButton(ButtonFourth)
     BindCheckBox(CheckBoxFirst, ButtonFirst, Chart.BarS.ShowLine)
     BindButton(ButtonFirst)
-    Dim chk As CheckBox = GetCheckConnectBetweenGroups()
-    Dim ctl As Control = GetPanelNC122()
+    Dim chk As CheckBox = CheckConnectBetweenGroups
+    Dim ctl As Control = PanelNC122
     BindCheckBox(chk, ctl, Chart.BarS.ShowConnectBetweenMeans)
-    SetPanelNC122(ctl)
-    SetCheckConnectBetweenGroups(chk)
+    PanelNC122 = ctl
+    CheckConnectBetweenGroups = chk
     Dim btn As Button = GetBtnConnectBetweenGroupsLines()
     BindButton(btn)
-    SetBtnConnectBetweenGroupsLines(btn)
+    BtnConnectBetweenGroupsLines = btn
     Dim splitBtn As SplitButton = GetBtnConnectGroupsLine()
     InitializeSplitButton(splitBtn, Chart.BarS.ConnectBetweenMeans.Line)
-    SetBtnConnectGroupsLine(splitBtn)
+    BtnConnectGroupsLine = splitBtn
     ' This reads Chart.BarS.Stack directly rather than the radios, so PanelTenth is disabled only
     ' for Stack 2, which is the third radio.
     PanelTenth.Enabled = Chart.BarS.Stack <> 2
@@ -107,42 +107,42 @@ Partial Public NotInheritable Class BarChart3DFrm
     BindCheckBox(CheckBoxFifth, SplitButtonMain, Chart.ReferenceValueFrame.Active)
     BindComboBoxText(ComboBoxFirst, StringTable.ReadString(79721), Chart.ReferenceValueFrame.Txt)
     InitializeSplitButton(SplitButtonMain, Chart.ReferenceValueFrame.Line)
-    chk = GetCheckBox52()
-    ctl = GetPanel42()
+    chk = CheckBox52
+    ctl = Panel42
     BindCheckBox(chk, ctl, Chart.ShowReferenceValueFill)
-    SetPanel42(ctl)
-    SetCheckBox5(chk)
+    Panel42 = ctl
+    CheckBox5 = chk
     splitBtn = GetSplitButton1()
     BindSplitButton(splitBtn, Chart.ReferenceValueFill)
     SetSplitButton12(splitBtn)
     spin = GetSpinBox12()
     BindSpinBox(spin, Chart.ReferenceValueFillTransparency)
-    SetSpinBox13(spin)
-    chk = GetCheckBox42()
-    ctl = GetPanel3()
+    SpinBox13 = spin
+    chk = CheckBox42
+    ctl = Panel3
     BindCheckBox(chk, ctl, Chart.DataLabel.Active)
-    SetPanel32(ctl)
-    SetCheckBox42(chk)
+    Panel32 = ctl
+    CheckBox42 = chk
     btn = GetButton32()
     BindButton(btn)
-    SetButton3(btn)
-    cbo = GetComboBox23()
+    Button3 = btn
+    cbo = ComboBox23
     BindComboBoxIndex(cbo, StringTable.ReadString(79861), Chart.DataLabelPosition)
-    SetComboBox22(cbo)
-    chk = GetCheckBox3()
+    ComboBox22 = cbo
+    chk = CheckBox3
     BindCheckBox(chk, Chart.DataLabelOverrideColor)
-    SetCheckBox3(chk)
-    chk = GetCheckBox2()
+    CheckBox3 = chk
+    chk = CheckBox2
     BindCheckBox(chk, Chart.FrameDataLabels)
-    SetCheckBox2(chk)
+    CheckBox2 = chk
     LoadLayoutValues()
-    btn = GetSecondaryButton()
+    btn = SecondaryButton
     BindButton(btn)
-    SetSecondaryButton(btn)
+    SecondaryButton = btn
     BindButton(ButtonControl02)
-    btn = GetPrimaryButton()
+    btn = PrimaryButton
     BindButton(btn)
-    SetPrimaryButton(btn)
+    PrimaryButton = btn
     BindButton(ButtonControl01)
 
     ' Walls are handled in the order 5, 4, 0, 1, 2, 3 in each of the five blocks below. A
@@ -188,153 +188,153 @@ Partial Public NotInheritable Class BarChart3DFrm
     ' titleText feeds both the Title1(2) and Title2(2) combo boxes. The Title1(3) and Title2(3)
     ' boxes take their list text from _lastError and _patternName instead.
     titleText = StringTable.ReadString(79924)
-    chk = GetCheckBoxNC5()
+    chk = CheckBoxNC5
     BindCheckBox(chk, AxisPanel, Chart.Labs.Title1(3).Active)
-    SetCheckBoxNC5(chk)
+    CheckBoxNC5 = chk
     BindComboBoxText(ChartStyleComboBox, _lastError, Chart.Labs.Title1(3).Text)
     btn = GetButtonNC5()
     BindButton(btn)
-    SetButtonNC5(btn)
+    ButtonNC5 = btn
     BindButton(CancelButton)
-    chk = GetCheckBoxNC6()
+    chk = CheckBoxNC6
     BindCheckBox(chk, LegendPanel, Chart.Labs.Title2(3).Active)
-    SetCheckBoxNC6(chk)
+    CheckBoxNC6 = chk
     cbo = GetComboBoxNC6()
     BindComboBoxText(cbo, _patternName, Chart.Labs.Title2(3).Text)
-    SetComboBoxNC6(cbo)
+    ComboBoxNC6 = cbo
     btn = GetButtonNC7()
     BindButton(btn)
-    SetButtonNC7(btn)
+    ButtonNC7 = btn
     BindButton(CloseButton)
     BindCheckBox(ShowLegendCheckBox, ChartPanel, Chart.Labs.Title1(2).Active)
     cbo = GetComboBoxNC5()
     BindComboBoxText(cbo, titleText, Chart.Labs.Title1(2).Text)
-    SetComboBoxNC5(cbo)
+    ComboBoxNC5 = cbo
     BindButton(OkButton)
     BindButton(PrintButton)
     BindCheckBox(Show3DCheckBox, PreviewPanel, Chart.Labs.Title2(2).Active)
     cbo = GetComboBoxNC4()
     BindComboBoxText(cbo, titleText, Chart.Labs.Title2(2).Text)
-    SetComboBoxNC4(cbo)
+    ComboBoxNC4 = cbo
     btn = GetButtonNC6()
     BindButton(btn)
-    SetButtonNC6(btn)
+    ButtonNC6 = btn
     BindButton(ApplyButton)
 
-    chk = GetCheckBox10()
+    chk = CheckBox10
     BindCheckBox(chk, Chart.Legend.Active)
-    SetCheckBox10(chk)
+    CheckBox10 = chk
     cbo = GetComboBox5()
     BindComboBoxIndex(cbo, StringTable.ReadString(80043), Chart.Legend.ActiveOnlyIfMultiGroups)
-    SetComboBox1(cbo)
+    ComboBox1 = cbo
     InitializeLegendPosition()
     spin = GetSpinBox5()
     ' Margin indices are bound in the order 0, 1, 3, 2. The pairing of spin box to index decides
     ' which side each box edits, not the sequence. MarginInside below uses the same pairing, and
     ' PD.Margin uses 3, 2, 0, 1.
     BindSpinBox(spin, Chart.Legend.Margin(0))
-    SetSpinBox52(spin)
+    SpinBox52 = spin
     spin = GetSpinBox4()
     BindSpinBox(spin, Chart.Legend.Margin(1))
-    SetSpinBox43(spin)
+    SpinBox43 = spin
     spin = GetSpinBox33()
     BindSpinBox(spin, Chart.Legend.Margin(3))
-    SetSpinBox3(spin)
+    SpinBox3 = spin
     spin = GetSpinBox63()
     BindSpinBox(spin, Chart.Legend.Margin(2))
-    SetSpinBox63(spin)
+    SpinBox63 = spin
     legendText = StringTable.ReadString(60160)
-    chk = GetCheckBox9()
-    ctl = GetPanel8()
+    chk = CheckBox9
+    ctl = Panel8
     BindCheckBox(chk, ctl, Chart.Legend.Label.Active)
-    SetPanel8(ctl)
-    SetCheckBox9(chk)
+    Panel8 = ctl
+    CheckBox9 = chk
     cbo = GetComboBox3()
     BindComboBoxText(cbo, legendText, Chart.Legend.Label.Text)
-    SetComboBox3(cbo)
+    ComboBox3 = cbo
     btn = GetButton52()
     BindButton(btn)
-    SetButton5(btn)
-    btn = GetButton4()
+    Button5 = btn
+    btn = Button4
     BindButton(btn)
-    SetButton4(btn)
-    chk = GetCheckBox8()
-    ctl = GetPanel9()
+    Button4 = btn
+    chk = CheckBox8
+    ctl = Panel9
     BindCheckBox(chk, ctl, Chart.Legend.Label2.Active)
-    SetPanel92(ctl)
-    SetCheckBox8(chk)
+    Panel92 = ctl
+    CheckBox8 = chk
     cbo = GetComboBox4()
     BindComboBoxText(cbo, legendText, Chart.Legend.Label2.Text)
-    SetComboBox4(cbo)
+    ComboBox4 = cbo
     btn = GetButton7()
     BindButton(btn)
-    SetButton7(btn)
-    btn = GetButton6()
+    Button7 = btn
+    btn = Button6
     BindButton(btn)
-    SetButton62(btn)
-    chk = GetCheckBox7()
+    Button62 = btn
+    chk = CheckBox7
     ' The same split button is both the dependent of the frame check box and the control set up
     ' next. It is stored after the check-box binding and fetched again before
     ' InitializeSplitButton. Several check box and button pairs below follow the same pattern.
-    ctl = GetSplitButton22()
+    ctl = SplitButton22
     BindCheckBox(chk, ctl, Chart.Legend.ShowFrame)
-    SetSplitButton22(ctl)
-    SetCheckBox7(chk)
-    splitBtn = GetSplitButton22()
+    SplitButton22 = ctl
+    CheckBox7 = chk
+    splitBtn = SplitButton22
     InitializeSplitButton(splitBtn, Chart.Legend.Frame)
-    SetSplitButton22(splitBtn)
-    chk = GetCheckBox6()
-    ctl = GetPanel63()
+    SplitButton22 = splitBtn
+    chk = CheckBox6
+    ctl = Panel63
     BindCheckBox(chk, ctl, Chart.Legend.ShowFill)
-    SetPanel62(ctl)
-    SetCheckBox62(chk)
+    Panel62 = ctl
+    CheckBox62 = chk
     splitBtn = GetSplitButton3()
     BindSplitButton(splitBtn, Chart.Legend.Fill)
     SetSplitButton32(splitBtn)
     spin = GetSpinBox2()
     BindSpinBox(spin, Chart.Legend.Transparency)
-    SetSpinBox22(spin)
-    cbo = GetComboBox22()
+    SpinBox22 = spin
+    cbo = ComboBox22
     BindComboBoxIndex(cbo, StringTable.ReadString(61201), Chart.Legend.NumColumns)
-    SetComboBox23(cbo)
-    cbo = GetComboBox32()
+    ComboBox23 = cbo
+    cbo = ComboBox32
     BindComboBoxIndex(cbo, StringTable.ReadString(61168), Chart.Legend.EntryDirection)
-    SetComboBox32(cbo)
+    ComboBox32 = cbo
     spin = GetSpinBox43()
     BindSpinBox(spin, Chart.Legend.MarginInside(0))
-    SetSpinBox42(spin)
+    SpinBox42 = spin
     spin = GetSpinBox23()
     BindSpinBox(spin, Chart.Legend.MarginInside(1))
-    SetSpinBox2(spin)
+    SpinBox2 = spin
     spin = GetSpinBox3()
     BindSpinBox(spin, Chart.Legend.MarginInside(3))
-    SetSpinBox32(spin)
+    SpinBox32 = spin
     spin = GetSpinBox13()
     BindSpinBox(spin, Chart.Legend.MarginInside(2))
-    SetSpinBox12(spin)
+    SpinBox12 = spin
     spin = GetSpinBox62()
     BindSpinBox(spin, Chart.Legend.MarginInsideBetweenSymText)
-    SetSpinBox62(spin)
+    SpinBox62 = spin
     spin = GetSpinBox53()
     BindSpinBox(spin, Chart.Legend.MarginInsideBetweenColumns)
-    SetSpinBox53(spin)
+    SpinBox53 = spin
     btn = GetBtnGLabelFont()
     BindButton(btn)
-    SetBtnGLabelFont(btn)
+    BtnGLabelFont = btn
     cbo = GetDropDownGLabelColorSource()
     BindComboBoxIndex(cbo, StringTable.ReadString(79416), Chart.Legend.GLabColorSource)
     SetDropDownGLabelColorSource(cbo)
-    cbo = GetDropDownLegendUseSizeGrp()
+    cbo = DropDownLegendUseSizeGrp
     BindComboBoxIndex(cbo, StringTable.ReadString(80116), Chart.Legend.GLabUseActualSymSize)
-    SetDropDownLegendUseSizeGrp(cbo)
+    DropDownLegendUseSizeGrp = cbo
     spin = GetSpinGLabelSymbolSize()
     ' The symbol size comes from GLab(0), while the custom label, its text and the custom font
     ' below use GLab(1).
     BindSpinBox(spin, Chart.Legend.GLab(0).SymbolSize)
-    SetSpinGLabelSymbolSize(spin)
-    cbo = GetDropDownLegendDispSymGrp()
+    SpinGLabelSymbolSize = spin
+    cbo = DropDownLegendDispSymGrp
     BindComboBoxIndex(cbo, StringTable.ReadString(60753), Chart.Legend.GLabSymDisplayType)
-    SetDropDownLegendDispSymGrp(cbo)
+    DropDownLegendDispSymGrp = cbo
 
     If Not _eventsWired Then
       AddHandler GetListBoxGroupLegend().SelectedIndexChanged, AddressOf OnLegendGroupCheckedChanged
@@ -344,25 +344,25 @@ Partial Public NotInheritable Class BarChart3DFrm
     ' PanelNC92 is disabled before the legend list is filled starting at index 0.
     GetPanelNC92().Enabled = False
     FillLegendItems(0)
-    btn = GetButton23()
+    btn = Button23
     BindButton(btn)
-    SetButton2(btn)
-    btn = GetButton12()
+    Button2 = btn
+    btn = Button12
     BindButton(btn)
-    SetButton13(btn)
+    Button13 = btn
     chk = GetCheckGLabelCustomLabel()
     ctl = GetTextBoxGLabelText()
     BindCheckBox(chk, ctl, Chart.Legend.GLab(1).CustomLabel)
-    SetTextBoxGLabelText(ctl)
-    SetCheckGLabelCustomLabel(chk)
+    TextBoxGLabelText = ctl
+    CheckGLabelCustomLabel = chk
     Dim txt As TextBoxNC = GetTextBoxGLabelText()
     SetTextBoxValue(1, txt, Chart.Legend.GLab(1).TxT.Text)
-    SetTextBoxGLabelText(txt)
+    TextBoxGLabelText = txt
     chk = GetCheckGLabelCustomFont()
     ctl = GetBtnGLabelFontI()
     BindCheckBox(chk, ctl, Chart.Legend.GLab(1).CustomFont)
     SetBtnGLabelFontI(ctl)
-    SetCheckGLabelCustomFont(chk)
+    CheckGLabelCustomFont = chk
     btn = GetBtnGLabelFontI()
     BindButton(btn)
     SetBtnGLabelFontI(btn)
@@ -372,10 +372,10 @@ Partial Public NotInheritable Class BarChart3DFrm
     maxText = StringTable.ReadString(59763)
     cbo = GetComboBox07()
     BindComboBoxText(cbo, minText, Chart.Axis(0).Ref.MinHold)
-    SetComboBox07(cbo)
+    ComboBox07 = cbo
     cbo = GetComboBox06()
     BindComboBoxText(cbo, maxText, Chart.Axis(0).Ref.MaxHold)
-    SetComboBox06(cbo)
+    ComboBox06 = cbo
     scaleText = StringTable.ReadString(59565)
     logBaseText = StringTable.ReadString(59586)
     logFormatText = StringTable.ReadString(59659)
@@ -383,79 +383,79 @@ Partial Public NotInheritable Class BarChart3DFrm
     ' Axis(0).Scale counts from 1, but the combo index counts from 0, so the value is shifted down
     ' by one. A stored Scale of 1 selects the first entry and 2 selects the second.
     BindComboBoxIndex(cbo, scaleText, Chart.Axis(0).Scale - 1)
-    SetComboBox03(cbo)
-    cbo = GetComboBox04()
+    ComboBox03 = cbo
+    cbo = ComboBox04
     BindComboBoxIndex(cbo, logBaseText, Chart.Axis(0).LogBaseId)
-    SetComboBox04(cbo)
-    cbo = GetComboBox05()
+    ComboBox04 = cbo
+    cbo = ComboBox05
     BindComboBoxIndex(cbo, logFormatText, Chart.Axis(0).LogFormat)
-    SetComboBox05(cbo)
+    ComboBox05 = cbo
     chk = GetCheckBox01()
-    ctl = GetPanel01()
+    ctl = Panel01
     BindCheckBox(chk, ctl, Chart.Axis(0).Label.Active)
-    SetPanel01(ctl)
-    SetCheckBox01(chk)
+    Panel01 = ctl
+    CheckBox01 = chk
     cbo = GetComboBox02()
     ' The label combos for axes 0, 1 and 4 use _dataFileName as list text, and those for axes 2
     ' and 3 use _sheetName.
     BindComboBoxText(cbo, _dataFileName, Chart.Axis(0).Label.Text)
-    SetComboBox02(cbo)
+    ComboBox02 = cbo
     btn = GetButton04()
     BindButton(btn)
-    SetButton04(btn)
-    btn = GetButton03()
+    Button04 = btn
+    btn = Button03
     BindButton(btn)
-    SetButton03(btn)
+    Button03 = btn
     chk = GetCheckBox02()
-    ctl = GetButtonPanel()
+    ctl = ButtonPanel
     BindCheckBox(chk, ctl, Chart.Axis(1).Label.Active)
-    SetButtonPanel(ctl)
-    SetCheckBox02(chk)
+    ButtonPanel = ctl
+    CheckBox02 = chk
     cbo = GetComboBox01()
     BindComboBoxText(cbo, _dataFileName, Chart.Axis(1).Label.Text)
-    SetComboBox01(cbo)
+    ComboBox01 = cbo
     btn = GetButton02()
     BindButton(btn)
-    SetButton02(btn)
-    btn = GetButton01()
+    Button02 = btn
+    btn = Button01
     BindButton(btn)
-    SetButton01(btn)
+    Button01 = btn
 
     ' A single list string is shared by the crossing combo pairs of all five axes.
     crossesText = StringTable.ReadString(80173)
     chk = GetShowBorderCheckBox()
-    ctl = GetBottomPanel()
+    ctl = BottomPanel
     BindCheckBox(chk, ctl, Chart.Axis(0).Line.Active)
-    SetBottomPanel(ctl)
-    SetShowBorderCheckBox(chk)
-    splitBtn = GetExportSplitButton()
+    BottomPanel = ctl
+    ShowBorderCheckBox = chk
+    splitBtn = ExportSplitButton
     InitializeSplitButton(splitBtn, Chart.Axis(0).Line)
-    SetExportSplitButton(splitBtn)
+    ExportSplitButton = splitBtn
     cbo = GetFontComboBox()
     Dim cbo2 As ComboBoxNC = GetChartTypeComboBox()
     ' For axis 0 the font combo box is passed first and the chart-type box second. The argument
     ' order decides which box takes which role in the pair.
     BindComboBoxPair(cbo, cbo2, crossesText, Chart.Axis(0).CrossesAxis)
-    SetChartTypeComboBox(cbo2)
-    SetFontComboBox(cbo)
+    ChartTypeComboBox = cbo2
+    FontComboBox = cbo
     chk = GetShowAxesCheckBox()
-    ctl = GetTopPanel()
+    ctl = TopPanel
     BindCheckBox(chk, ctl, Chart.Axis(1).Line.Active)
-    SetTopPanel(ctl)
-    SetShowAxesCheckBox(chk)
-    splitBtn = GetPrintSplitButton()
+    TopPanel = ctl
+    ShowAxesCheckBox = chk
+    splitBtn = PrintSplitButton
     InitializeSplitButton(splitBtn, Chart.Axis(1).Line)
-    SetPrintSplitButton(splitBtn)
+    PrintSplitButton = splitBtn
     cbo2 = GetLayoutComboBox()
     cbo = GetColorSchemeComboBox()
     BindComboBoxPair(cbo2, cbo, crossesText, Chart.Axis(1).CrossesAxis)
-    SetColorSchemeComboBox(cbo)
-    SetLayoutComboBox(cbo2)
+    ColorSchemeComboBox = cbo
+    LayoutComboBox = cbo2
     chk = GetEnableShadowCheckBox()
     ctl = GetFontButton()
     BindCheckBox(chk, ctl, Chart.Axis(0).TickMajor.Active)
     SetFontButton(ctl)
-    SetEnableShadowCheckBox(chk)
+    EnableShadowCheckBox = chk
     btn = GetFontButton()
     BindButton(btn)
     SetFontButton(btn)
@@ -463,41 +463,41 @@ Partial Public NotInheritable Class BarChart3DFrm
     ctl = GetColorButton()
     BindCheckBox(chk, ctl, Chart.Axis(1).TickMajor.Active)
     SetColorButton(ctl)
-    SetShowValuesCheckBox(chk)
+    ShowValuesCheckBox = chk
     btn = GetColorButton()
     BindButton(btn)
     SetColorButton(btn)
     btn = GetBrowseButton()
     BindButton(btn)
-    SetBrowseButton(btn)
+    BrowseButton = btn
     chk = GetShowTitleCheckBox()
-    ctl = GetOptionsPanel()
+    ctl = OptionsPanel
     BindCheckBox(chk, ctl, Chart.Axis(0).Ref.Active)
-    SetOptionsPanel2(ctl)
-    SetShowTitleCheckBox(chk)
+    OptionsPanel2 = ctl
+    ShowTitleCheckBox = chk
     btn = GetPreviewButton()
     BindButton(btn)
-    SetPreviewButton(btn)
-    btn = GetHelpButton()
+    PreviewButton = btn
+    btn = HelpButton
     BindButton(btn)
-    SetHelpButton(btn)
+    HelpButton = btn
     btn = GetResetButton()
     BindButton(btn)
-    SetResetButton(btn)
+    ResetButton = btn
     chk = GetEnableGradientCheckBox()
-    ctl = GetToolbarPanel()
+    ctl = ToolbarPanel
     BindCheckBox(chk, ctl, Chart.Axis(1).Ref.Active)
-    SetToolbarPanel(ctl)
-    SetEnableGradientCheckBox(chk)
+    ToolbarPanel = ctl
+    EnableGradientCheckBox = chk
     btn = GetCloseButton()
     BindButton(btn)
-    SetCloseButton(btn)
-    btn = GetPrintButton()
+    CloseButton = btn
+    btn = PrintButton
     BindButton(btn)
-    SetPrintButton(btn)
+    PrintButton = btn
     btn = GetExportButton()
     BindButton(btn)
-    SetExportButton(btn)
+    ExportButton = btn
     chk = GetShowLegendCheckBox()
     ' For axis 0 and axis 1 minor ticks, the dependents are the controls returned by
     ' GetCancelButton and GetOkButton. These are stored, then fetched again for BindButton further
@@ -505,12 +505,12 @@ Partial Public NotInheritable Class BarChart3DFrm
     ctl = GetCancelButton()
     BindCheckBox(chk, ctl, Chart.Axis(0).TickMinor.Active)
     SetCancelButton(ctl)
-    SetShowLegendCheckBox(chk)
+    ShowLegendCheckBox = chk
     chk = GetShowGridCheckBox()
     ctl = GetOkButton()
     BindCheckBox(chk, ctl, Chart.Axis(1).TickMinor.Active)
     SetOkButton(ctl)
-    SetShowGridCheckBox(chk)
+    ShowGridCheckBox = chk
     btn = GetCancelButton()
     BindButton(btn)
     SetCancelButton(btn)
@@ -519,280 +519,280 @@ Partial Public NotInheritable Class BarChart3DFrm
     SetOkButton(btn)
     btn = GetApplyButton()
     BindButton(btn)
-    SetApplyButton(btn)
+    ApplyButton = btn
 
-    chk = GetCheckBox03()
-    ctl = GetPanel06()
+    chk = CheckBox03
+    ctl = Panel06
     BindCheckBox(chk, ctl, Chart.Axis(2).Label.Active)
-    SetPanel06(ctl)
-    SetCheckBox03(chk)
+    Panel06 = ctl
+    CheckBox03 = chk
     cbo2 = GetComboBox08()
     BindComboBoxText(cbo2, _sheetName, Chart.Axis(2).Label.Text)
-    SetComboBox08(cbo2)
+    ComboBox08 = cbo2
     btn = GetButton06()
     BindButton(btn)
-    SetButton06(btn)
-    btn = GetButton05()
+    Button06 = btn
+    btn = Button05
     BindButton(btn)
-    SetButton05(btn)
-    chk = GetCheckBox04()
-    ctl = GetPanel07()
+    Button05 = btn
+    chk = CheckBox04
+    ctl = Panel07
     BindCheckBox(chk, ctl, Chart.Axis(3).Label.Active)
-    SetPanel07(ctl)
-    SetCheckBox04(chk)
+    Panel07 = ctl
+    CheckBox04 = chk
     cbo2 = GetComboBox09()
     BindComboBoxText(cbo2, _sheetName, Chart.Axis(3).Label.Text)
-    SetComboBox09(cbo2)
+    ComboBox09 = cbo2
     btn = GetButton08()
     BindButton(btn)
-    SetButton08(btn)
-    btn = GetButton07()
+    Button08 = btn
+    btn = Button07
     BindButton(btn)
-    SetButton07(btn)
-    chk = GetCheckBox06()
-    ctl = GetPanel10()
+    Button07 = btn
+    chk = CheckBox06
+    ctl = Panel10
     BindCheckBox(chk, ctl, Chart.Axis(2).Line.Active)
-    SetPanel103(ctl)
-    SetCheckBox06(chk)
-    splitBtn = GetSplitButton02()
+    Panel103 = ctl
+    CheckBox06 = chk
+    splitBtn = SplitButton02
     InitializeSplitButton(splitBtn, Chart.Axis(2).Line)
-    SetSplitButton02(splitBtn)
+    SplitButton02 = splitBtn
     cbo2 = GetComboBox132()
     cbo = GetComboBox12()
     BindComboBoxPair(cbo2, cbo, crossesText, Chart.Axis(2).CrossesAxis)
-    SetComboBox12(cbo)
-    SetComboBox13(cbo2)
-    chk = GetCheckBox05()
-    ctl = GetPanel09()
+    ComboBox12 = cbo
+    ComboBox13 = cbo2
+    chk = CheckBox05
+    ctl = Panel09
     BindCheckBox(chk, ctl, Chart.Axis(3).Line.Active)
-    SetPanel09(ctl)
-    SetCheckBox05(chk)
-    splitBtn = GetSplitButton01()
+    Panel09 = ctl
+    CheckBox05 = chk
+    splitBtn = SplitButton01
     InitializeSplitButton(splitBtn, Chart.Axis(3).Line)
-    SetSplitButton01(splitBtn)
+    SplitButton01 = splitBtn
     cbo2 = GetComboBox11()
     cbo = GetComboBox10()
     BindComboBoxPair(cbo2, cbo, crossesText, Chart.Axis(3).CrossesAxis)
-    SetComboBox10(cbo)
-    SetComboBox11(cbo2)
-    chk = GetCheckBox4()
+    ComboBox10 = cbo
+    ComboBox11 = cbo2
+    chk = CheckBox4
     ctl = GetButton22()
     BindCheckBox(chk, ctl, Chart.Axis(2).TickMajor.Active)
     SetButton22(ctl)
-    SetCheckBox4(chk)
+    CheckBox4 = chk
     btn = GetButton22()
     BindButton(btn)
     SetButton22(btn)
-    chk = GetCheckBox12()
+    chk = CheckBox12
     ctl = GetButton1()
     BindCheckBox(chk, ctl, Chart.Axis(3).TickMajor.Active)
     SetButton1(ctl)
-    SetCheckBox1(chk)
+    CheckBox1 = chk
     btn = GetButton1()
     BindButton(btn)
     SetButton1(btn)
-    chk = GetCheckBox32()
-    ctl = GetPanel32()
+    chk = CheckBox32
+    ctl = Panel32
     BindCheckBox(chk, ctl, Chart.Axis(2).Ref.Active)
-    SetPanel3(ctl)
-    SetCheckBox32(chk)
+    Panel3 = ctl
+    CheckBox32 = chk
     btn = GetButton62()
     BindButton(btn)
-    SetButton6(btn)
-    btn = GetButton5()
+    Button6 = btn
+    btn = Button5
     BindButton(btn)
-    SetButton52(btn)
-    chk = GetCheckBox22()
-    ctl = GetPanel2()
+    Button52 = btn
+    chk = CheckBox22
+    ctl = Panel2
     BindCheckBox(chk, ctl, Chart.Axis(3).Ref.Active)
-    SetPanel24(ctl)
-    SetCheckBox22(chk)
+    Panel24 = ctl
+    CheckBox22 = chk
     btn = GetButton42()
     BindButton(btn)
-    SetButton42(btn)
-    btn = GetButton3()
+    Button42 = btn
+    btn = Button3
     BindButton(btn)
-    SetButton32(btn)
+    Button32 = btn
 
-    chk = GetCheckBox1()
-    ctl = GetPanel24()
+    chk = CheckBox1
+    ctl = Panel24
     BindCheckBox(chk, ctl, Chart.Axis(4).Label.Active)
-    SetPanel23(ctl)
-    SetCheckBox12(chk)
+    Panel23 = ctl
+    CheckBox12 = chk
     cbo2 = GetComboBox13()
     BindComboBoxText(cbo2, _dataFileName, Chart.Axis(4).Label.Text)
-    SetComboBox15(cbo2)
+    ComboBox15 = cbo2
     btn = GetButton2()
     BindButton(btn)
-    SetButton23(btn)
-    btn = GetButton13()
+    Button23 = btn
+    btn = Button13
     BindButton(btn)
-    SetButton12(btn)
-    chk = GetSlot48()
-    ctl = GetSlot49()
+    Button12 = btn
+    chk = Slot48
+    ctl = Slot49
     BindCheckBox(chk, ctl, Chart.Axis(4).Line.Active)
-    SetSlot49(ctl)
-    SetSlot48(chk)
-    splitBtn = GetSlot53()
+    Slot49 = ctl
+    Slot48 = chk
+    splitBtn = Slot53
     InitializeSplitButton(splitBtn, Chart.Axis(4).Line)
-    SetSlot53(splitBtn)
+    Slot53 = splitBtn
     cbo2 = GetSlot54()
     cbo = GetSlot51()
     BindComboBoxPair(cbo2, cbo, crossesText, Chart.Axis(4).CrossesAxis)
-    SetSlot51(cbo)
-    SetSlot54(cbo2)
-    chk = GetSlot45()
+    Slot51 = cbo
+    Slot54 = cbo2
+    chk = Slot45
     ctl = GetSlot39()
     BindCheckBox(chk, ctl, Chart.Axis(4).TickMajor.Active)
     SetSlot39(ctl)
-    SetSlot45(chk)
+    Slot45 = chk
     btn = GetSlot39()
     BindButton(btn)
     SetSlot39(btn)
-    chk = GetSlot43()
-    ctl = GetSlot40()
+    chk = Slot43
+    ctl = Slot40
     BindCheckBox(chk, ctl, Chart.Axis(4).Ref.Active)
-    SetSlot40(ctl)
-    SetSlot43(chk)
+    Slot40 = ctl
+    Slot43 = chk
     btn = GetSlot42()
     BindButton(btn)
-    SetSlot42(btn)
-    btn = GetSlot41()
+    Slot42 = btn
+    btn = Slot41
     BindButton(btn)
-    SetSlot41(btn)
+    Slot41 = btn
 
-    chk = GetSlot25()
-    ctl = GetSlot22()
+    chk = Slot25
+    ctl = Slot22
     BindCheckBox(chk, ctl, Chart.Axis(0).GridMajor.Active)
-    SetSlot22(ctl)
-    SetSlot25(chk)
-    splitBtn = GetSlot22()
+    Slot22 = ctl
+    Slot25 = chk
+    splitBtn = Slot22
     InitializeSplitButton(splitBtn, Chart.Axis(0).GridMajor.Line)
-    SetSlot22(splitBtn)
-    chk = GetSlot24()
-    ctl = GetSlot21()
+    Slot22 = splitBtn
+    chk = Slot24
+    ctl = Slot21
     BindCheckBox(chk, ctl, Chart.Axis(0).GridMinor.Active)
-    SetSlot21(ctl)
-    SetSlot24(chk)
-    splitBtn = GetSlot21()
+    Slot21 = ctl
+    Slot24 = chk
+    splitBtn = Slot21
     InitializeSplitButton(splitBtn, Chart.Axis(0).GridMinor.Line)
-    SetSlot21(splitBtn)
+    Slot21 = splitBtn
     ' Each fill strip is bound after a grid group: strip 1 after the axis 0 grids, strip 0 after
     ' the axis 2 grid, and strip 2 after the axis 4 grid.
-    chk = GetSlot20()
-    ctl = GetSlot16()
+    chk = Slot20
+    ctl = Slot16
     BindCheckBox(chk, ctl, Chart.FillStrip(1).Visible)
-    SetSlot16(ctl)
-    SetSlot20(chk)
+    Slot16 = ctl
+    Slot20 = chk
     splitBtn = GetSlot17()
     BindSplitButton(splitBtn, Chart.FillStrip(1).FillFormat.Fill)
     SetSlot17(splitBtn)
     spin = GetSlot19()
     BindSpinBox(spin, Chart.FillStrip(1).FillFormat.Transparency)
-    SetSlot19(spin)
-    chk = GetSlot13()
-    ctl = GetSlot11()
+    Slot19 = spin
+    chk = Slot13
+    ctl = Slot11
     BindCheckBox(chk, ctl, Chart.Axis(2).GridMajor.Active)
-    SetSlot11(ctl)
-    SetSlot13(chk)
-    splitBtn = GetSlot11()
+    Slot11 = ctl
+    Slot13 = chk
+    splitBtn = Slot11
     InitializeSplitButton(splitBtn, Chart.Axis(2).GridMajor.Line)
-    SetSlot11(splitBtn)
-    chk = GetSlot14()
-    ctl = GetSlot07()
+    Slot11 = splitBtn
+    chk = Slot14
+    ctl = Slot07
     BindCheckBox(chk, ctl, Chart.FillStrip(0).Visible)
-    SetSlot07(ctl)
-    SetSlot14(chk)
+    Slot07 = ctl
+    Slot14 = chk
     splitBtn = GetSlot08()
     BindSplitButton(splitBtn, Chart.FillStrip(0).FillFormat.Fill)
     SetSlot08(splitBtn)
     spin = GetSlot10()
     BindSpinBox(spin, Chart.FillStrip(0).FillFormat.Transparency)
-    SetSlot10(spin)
-    chk = GetSlot34()
-    ctl = GetSlot32()
+    Slot10 = spin
+    chk = Slot34
+    ctl = Slot32
     BindCheckBox(chk, ctl, Chart.Axis(4).GridMajor.Active)
-    SetSlot32(ctl)
-    SetSlot34(chk)
-    splitBtn = GetSlot32()
+    Slot32 = ctl
+    Slot34 = chk
+    splitBtn = Slot32
     InitializeSplitButton(splitBtn, Chart.Axis(4).GridMajor.Line)
-    SetSlot32(splitBtn)
+    Slot32 = splitBtn
     chk = GetSlot31()
-    ctl = GetSlot27()
+    ctl = Slot27
     BindCheckBox(chk, ctl, Chart.FillStrip(2).Visible)
-    SetSlot27(ctl)
-    SetSlot31(chk)
+    Slot27 = ctl
+    Slot31 = chk
     splitBtn = GetSlot28()
     BindSplitButton(splitBtn, Chart.FillStrip(2).FillFormat.Fill)
     SetSlot28(splitBtn)
     spin = GetSlot30()
     BindSpinBox(spin, Chart.FillStrip(2).FillFormat.Transparency)
-    SetSlot30(spin)
+    Slot30 = spin
 
-    chk = GetSlot03()
-    ctl = GetPanel103()
+    chk = Slot03
+    ctl = Panel103
     BindCheckBox(chk, ctl, Chart.PD.ShowBackgroundFill)
-    SetPanel102(ctl)
-    SetSlot03(chk)
+    Panel102 = ctl
+    Slot03 = chk
     splitBtn = GetSlot02()
     BindSplitButton(splitBtn, Chart.PD.BackgroundFill)
     SetSlot02(splitBtn)
     spin = GetSpinBox9()
     BindSpinBox(spin, Chart.PD.BackgroundTransparency)
-    SetSpinBox9(spin)
-    chk = GetSlot04()
-    ctl = GetSplitButton32()
+    SpinBox9 = spin
+    chk = Slot04
+    ctl = SplitButton32
     BindCheckBox(chk, ctl, Chart.PD.ShowBackgroundFrame)
-    SetSplitButton3(ctl)
-    SetSlot04(chk)
-    splitBtn = GetSplitButton32()
+    SplitButton3 = ctl
+    Slot04 = chk
+    splitBtn = SplitButton32
     InitializeSplitButton(splitBtn, Chart.PD.BackgroundFrame)
-    SetSplitButton3(splitBtn)
-    chk = GetCheckBox62()
-    ctl = GetPanel82()
+    SplitButton3 = splitBtn
+    chk = CheckBox62
+    ctl = Panel82
     BindCheckBox(chk, ctl, Chart.PD.ShowInteriorFill)
-    SetPanel82(ctl)
-    SetCheckBox6(chk)
+    Panel82 = ctl
+    CheckBox6 = chk
     splitBtn = GetSplitButton2()
     BindSplitButton(splitBtn, Chart.PD.InteriorFill)
     SetSplitButton2(splitBtn)
     spin = GetSpinBox8()
     BindSpinBox(spin, Chart.PD.InteriorTransparency)
-    SetSpinBox8(spin)
+    SpinBox8 = spin
 
     lightingText = StringTable.ReadString(80274)
     cbo2 = GetComboBox2()
     BindComboBoxIndex(cbo2, lightingText, Chart.LightingScheme)
-    SetComboBox2(cbo2)
-    chk = GetCheckBox5()
-    ctl = GetLightColorSplitButton()
+    ComboBox2 = cbo2
+    chk = CheckBox5
+    ctl = LightColorSplitButton
     BindCheckBox(chk, ctl, Chart.UseCustomLightColor)
     SetSplitButton1(ctl)
-    SetCheckBox52(chk)
-    splitBtn = GetLightColorSplitButton()
+    CheckBox52 = chk
+    splitBtn = LightColorSplitButton
     BindSplitButton(splitBtn, Chart.CustomLightColor)
     SetSplitButton1(splitBtn)
     spin = GetSpinBox6()
     BindSpinBox(spin, Chart.PD.DataHeight)
-    SetSpinBox6(spin)
+    SpinBox6 = spin
     spin = GetSpinBox7()
     BindSpinBox(spin, Chart.PD.DataWidth)
-    SetSpinBox7(spin)
+    SpinBox7 = spin
     spin = GetSpinBox52()
     BindSpinBox(spin, Chart.PD.Margin(3))
-    SetSpinBox5(spin)
+    SpinBox5 = spin
     spin = GetSpinBox42()
     BindSpinBox(spin, Chart.PD.Margin(2))
-    SetSpinBox4(spin)
+    SpinBox4 = spin
     spin = GetSpinBox32()
     BindSpinBox(spin, Chart.PD.Margin(0))
-    SetSpinBox33(spin)
+    SpinBox33 = spin
     spin = GetSpinBox22()
     BindSpinBox(spin, Chart.PD.Margin(1))
-    SetSpinBox23(spin)
+    SpinBox23 = spin
     spin = GetSpinBox()
     BindSpinBox(spin, Chart.Ex.NumGroups)
-    SetSpinBox(spin)
+    SpinBox = spin
     BindSpinBox(SpinBoxSecond, Chart.Ex.NumSubGroups)
 
     If Not _eventsWired Then
@@ -820,15 +820,15 @@ Partial Public NotInheritable Class BarChart3DFrm
     ' value, starts it expanded.
     Dim collapsed As Boolean = GlobalSettings.PlotWidth = 1
     btn = GetActionButton()
-    Dim curvedPanel As Panel = GetCurvedPanel()
-    Dim contentPanel As Panel = GetContentPanel()
+    Dim curvedPanel As Panel = CurvedPanel
+    Dim contentPanel As Panel = ContentPanel
     Dim container As SplitContainer = GetSplitContainer()
     ' The four controls are passed to TogglePanelCollapse, and each is then stored back through
     ' its setter.
     ChartHelpers.TogglePanelCollapse(collapsed, btn, curvedPanel, contentPanel, container)
     SetSplitContainer(container)
-    SetContentPanel(contentPanel)
-    SetCurvedPanel(curvedPanel)
+    ContentPanel = contentPanel
+    CurvedPanel = curvedPanel
     SetActionButton(btn)
 
     ' This test is separate from the collapsed flag above. PlotWidth 0 shows the expand icon, and

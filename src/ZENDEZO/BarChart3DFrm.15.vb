@@ -65,19 +65,19 @@ Partial Public NotInheritable Class BarChart3DFrm
             LabelFirst.Visible = False
             SpinBoxSecond.Visible = False
             PanelEleventh.Visible = False
-            GetSlot35().Visible = False
+            Slot35.Visible = False
         Else                                                    'Two-way
             CheckBoxFirst.Visible = False
             ButtonFirst.Visible = False
             ' Hiding CheckBoxFirst leaves a gap of this height. Each control below it moves up by
             ' the same amount.
             ToMove = CheckBoxFirst.Top - CheckBoxSecond.Top                 'Ver shift size
-            GetLabelNC5().Top -= ToMove
-            GetCheckConnectBetweenGroups().Top -= ToMove
-            FrmToProc = GetPanelNC122()
+            LabelNC5.Top -= ToMove
+            CheckConnectBetweenGroups.Top -= ToMove
+            FrmToProc = PanelNC122
             FrmToProc.Top = FrmToProc.Top - ToMove
-            GetLabelNC7().Top -= ToMove
-            GetDropDownLineShape().Top -= ToMove
+            LabelNC7.Top -= ToMove
+            DropDownLineShape.Top -= ToMove
 
             GetBtnConnectBetweenGroupsLines().Visible = True
             GetBtnConnectGroupsLine().Visible = False
@@ -87,7 +87,7 @@ Partial Public NotInheritable Class BarChart3DFrm
             SpinBoxSecond.Visible = True
             PanelEleventh.Visible = True
             RadioButtonSeventh.Visible = True
-            GetSlot35().Visible = True
+            Slot35.Visible = True
             ' RadioButtonThird takes RadioButtonFourth's row, and PanelEleventh moves up by the
             ' distance it saved.
             ToMove = RadioButtonThird.Top - RadioButtonFourth.Top
@@ -111,12 +111,12 @@ Partial Public NotInheritable Class BarChart3DFrm
 
     Private Sub UpdateCaptions()
         If Chart.NumFactors = 1 Then
-            GetSlot12().LabelText = StringTable.ReadString(74988)
-            GetSlot33().LabelText = StringTable.ReadString(81043)
+            Slot12.LabelText = StringTable.ReadString(74988)
+            Slot33.LabelText = StringTable.ReadString(81043)
             GetSlot31().Text = StringTable.ReadString(81082)
         Else
-            GetSlot12().LabelText = StringTable.ReadString(81129)
-            GetSlot33().LabelText = StringTable.ReadString(74724)
+            Slot12.LabelText = StringTable.ReadString(81129)
+            Slot33.LabelText = StringTable.ReadString(74724)
             GetSlot31().Text = StringTable.ReadString(74636)
         End If
 
@@ -174,7 +174,7 @@ Partial Public NotInheritable Class BarChart3DFrm
         End Select
         ' Window title: font caption, then a separator string, then the one- or two-factor text.
         Text = _fontName & StringTable.ReadString(82976) & If(Chart.NumFactors = 1, StringTable.ReadString(83042), StringTable.ReadString(82997))
-        GetZoomMenuItem().Text = _fontName & StringTable.ReadString(83085)
+        ZoomMenuItem.Text = _fontName & StringTable.ReadString(83085)
     End Sub
 
 

@@ -27,57 +27,57 @@ Partial Public NotInheritable Class BarChart3DFrm
 	End Sub
 	Private Sub InitializeLegendPosition()
 		If _eventsWired = False Then
-			AddHandler GetRadioButton12().CheckedChanged, AddressOf LegendPositionChanged
-			AddHandler GetRadioButton11().CheckedChanged, AddressOf LegendPositionChanged
-			AddHandler GetRadioButton10().CheckedChanged, AddressOf LegendPositionChanged
-			AddHandler GetRadioButton3().CheckedChanged, AddressOf LegendPositionChanged
-			AddHandler GetRadioButton21().CheckedChanged, AddressOf LegendPositionChanged
-			AddHandler GetRadioButton20().CheckedChanged, AddressOf LegendPositionChanged
-			AddHandler GetRadioButton19().CheckedChanged, AddressOf LegendPositionChanged
-			AddHandler GetRadioButton6().CheckedChanged, AddressOf LegendPositionChanged
-			AddHandler GetRadioButton2().CheckedChanged, AddressOf LegendPositionChanged
-			AddHandler GetRadioButton18().CheckedChanged, AddressOf LegendPositionChanged
-			AddHandler GetRadioButton17().CheckedChanged, AddressOf LegendPositionChanged
-			AddHandler GetRadioButton16().CheckedChanged, AddressOf LegendPositionChanged
-			AddHandler GetRadioButton5().CheckedChanged, AddressOf LegendPositionChanged
-			AddHandler GetRadioButton1().CheckedChanged, AddressOf LegendPositionChanged
-			AddHandler GetRadioButton15().CheckedChanged, AddressOf LegendPositionChanged
-			AddHandler GetRadioButton14().CheckedChanged, AddressOf LegendPositionChanged
-			AddHandler GetRadioButton13().CheckedChanged, AddressOf LegendPositionChanged
-			AddHandler GetRadioButton4().CheckedChanged, AddressOf LegendPositionChanged
-			AddHandler GetRadioButton9().CheckedChanged, AddressOf LegendPositionChanged
-			AddHandler GetRadioButton8().CheckedChanged, AddressOf LegendPositionChanged
-			AddHandler GetRadioButton7().CheckedChanged, AddressOf LegendPositionChanged
+			AddHandler RadioButton12.CheckedChanged, AddressOf LegendPositionChanged
+			AddHandler RadioButton11.CheckedChanged, AddressOf LegendPositionChanged
+			AddHandler RadioButton10.CheckedChanged, AddressOf LegendPositionChanged
+			AddHandler RadioButton3.CheckedChanged, AddressOf LegendPositionChanged
+			AddHandler RadioButton21.CheckedChanged, AddressOf LegendPositionChanged
+			AddHandler RadioButton20.CheckedChanged, AddressOf LegendPositionChanged
+			AddHandler RadioButton19.CheckedChanged, AddressOf LegendPositionChanged
+			AddHandler RadioButton6.CheckedChanged, AddressOf LegendPositionChanged
+			AddHandler RadioButton2.CheckedChanged, AddressOf LegendPositionChanged
+			AddHandler RadioButton18.CheckedChanged, AddressOf LegendPositionChanged
+			AddHandler RadioButton17.CheckedChanged, AddressOf LegendPositionChanged
+			AddHandler RadioButton16.CheckedChanged, AddressOf LegendPositionChanged
+			AddHandler RadioButton5.CheckedChanged, AddressOf LegendPositionChanged
+			AddHandler RadioButton1.CheckedChanged, AddressOf LegendPositionChanged
+			AddHandler RadioButton15.CheckedChanged, AddressOf LegendPositionChanged
+			AddHandler RadioButton14.CheckedChanged, AddressOf LegendPositionChanged
+			AddHandler RadioButton13.CheckedChanged, AddressOf LegendPositionChanged
+			AddHandler RadioButton4.CheckedChanged, AddressOf LegendPositionChanged
+			AddHandler RadioButton9.CheckedChanged, AddressOf LegendPositionChanged
+			AddHandler RadioButton8.CheckedChanged, AddressOf LegendPositionChanged
+			AddHandler RadioButton7.CheckedChanged, AddressOf LegendPositionChanged
 		End If
 		' Inside 0 maps positions 0 to 11. Inside 1 maps only positions 0 to 5, 7, 10 and 12. Any
 		' other combination leaves every radio button unchanged.
 		Select Case Chart.Legend.Inside
 			Case 0 'not inside plot region
 				Select Case Chart.Legend.Position
-					Case 0 : GetRadioButton12().Checked = True
-					Case 1 : GetRadioButton11().Checked = True
-					Case 2 : GetRadioButton10().Checked = True
-					Case 3 : GetRadioButton9().Checked = True
-					Case 4 : GetRadioButton8().Checked = True
-					Case 5 : GetRadioButton7().Checked = True
-					Case 6 : GetRadioButton3().Checked = True
-					Case 7 : GetRadioButton2().Checked = True
-					Case 8 : GetRadioButton1().Checked = True
-					Case 9 : GetRadioButton6().Checked = True
-					Case 10 : GetRadioButton5().Checked = True
-					Case 11 : GetRadioButton4().Checked = True
+					Case 0 : RadioButton12.Checked = True
+					Case 1 : RadioButton11.Checked = True
+					Case 2 : RadioButton10.Checked = True
+					Case 3 : RadioButton9.Checked = True
+					Case 4 : RadioButton8.Checked = True
+					Case 5 : RadioButton7.Checked = True
+					Case 6 : RadioButton3.Checked = True
+					Case 7 : RadioButton2.Checked = True
+					Case 8 : RadioButton1.Checked = True
+					Case 9 : RadioButton6.Checked = True
+					Case 10 : RadioButton5.Checked = True
+					Case 11 : RadioButton4.Checked = True
 				End Select
 			Case 1
 				Select Case Chart.Legend.Position
-					Case 0 : GetRadioButton21().Checked = True
-					Case 1 : GetRadioButton20().Checked = True
-					Case 2 : GetRadioButton19().Checked = True
-					Case 3 : GetRadioButton15().Checked = True
-					Case 4 : GetRadioButton14().Checked = True
-					Case 5 : GetRadioButton13().Checked = True
-					Case 7 : GetRadioButton18().Checked = True
-					Case 12 : GetRadioButton17().Checked = True
-					Case 10 : GetRadioButton16().Checked = True
+					Case 0 : RadioButton21.Checked = True
+					Case 1 : RadioButton20.Checked = True
+					Case 2 : RadioButton19.Checked = True
+					Case 3 : RadioButton15.Checked = True
+					Case 4 : RadioButton14.Checked = True
+					Case 5 : RadioButton13.Checked = True
+					Case 7 : RadioButton18.Checked = True
+					Case 12 : RadioButton17.Checked = True
+					Case 10 : RadioButton16.Checked = True
 				End Select
 		End Select
 	End Sub
@@ -106,11 +106,11 @@ Partial Public NotInheritable Class BarChart3DFrm
 				Chart.Axis(1).Scale = GetComboBox03().SelectedIndex + 1
 				Select Case Chart.Axis(1).Scale
 					Case 1
-						GetPanel03().Enabled = False
+						Panel03.Enabled = False
 						GetResetButton().Enabled = True
 						GetExportButton().Enabled = True
 					Case 2
-						GetPanel03().Enabled = True
+						Panel03.Enabled = True
 						GetResetButton().Enabled = False
 						GetExportButton().Enabled = False
 				End Select
@@ -160,7 +160,7 @@ Partial Public NotInheritable Class BarChart3DFrm
 	End Sub
 	Private Sub GatherButtons()
 		Dim C As Control
-		For Each TPage As TabPage In GetTabControl().TabPages
+		For Each TPage As TabPage In TabControl.TabPages
 			For Each C In TPage.Controls
 				GetPanelBlueBorder2().Controls.Add(C)
 			Next
@@ -227,7 +227,7 @@ Partial Public NotInheritable Class BarChart3DFrm
 				C.Text = LabelTexts(Z)
 			End If
 		Next
-		For Each TPage As TabPage In GetTabControl().TabPages
+		For Each TPage As TabPage In TabControl.TabPages
 			For Each C In TPage.Controls
 				If TypeOf C Is PanelLabelTop Then
 					Dim Indx As Integer = Reporting.SeriesModule.ParseIntegerField(C.Name)

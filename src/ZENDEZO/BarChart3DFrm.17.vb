@@ -49,7 +49,7 @@ Namespace ZENDEZO
                 End If
             Else
                 If keyData = Keys.Tab And GetActionButton().Focused AndAlso GlobalSettings.PlotWidth = 0 Then
-                    GetButtonNC2().Focus()
+                    ButtonNC2.Focus()
                     DataGridFocus = True
                 End If
             End If
@@ -73,13 +73,13 @@ Namespace ZENDEZO
             If e.Button = MouseButtons.Left Then
                 Dim isUnlocked As Boolean = GlobalSettings.PlotWidth = 0
                 Dim actionButton As Button = GetActionButton()
-                Dim curvedPanel As Panel = GetCurvedPanel()
-                Dim contentPanel As Panel = GetContentPanel()
+                Dim curvedPanel As Panel = CurvedPanel
+                Dim contentPanel As Panel = ContentPanel
                 Dim splitter As SplitContainer = GetSplitContainer()
                 ChartHelpers.TogglePanelCollapse(isUnlocked, actionButton, curvedPanel, contentPanel, splitter)
                 SetSplitContainer(splitter)
-                SetContentPanel(CType(contentPanel, PanelNC))
-                SetCurvedPanel(CType(curvedPanel, PanelCurvedNC))
+                ContentPanel = CType(contentPanel, PanelNC)
+                CurvedPanel = CType(curvedPanel, PanelCurvedNC)
                 SetActionButton(CType(actionButton, ButtonNC))
 
             End If
@@ -108,7 +108,7 @@ Namespace ZENDEZO
         End Sub
 
         Private Sub OnClickHiddenButton(ByVal sender As Object, ByVal e As System.EventArgs)
-            GetClickButton().PerformClick()
+            ClickButton.PerformClick()
         End Sub
 
         Private Sub OnOrientationMouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)

@@ -95,10 +95,10 @@ Partial Public NotInheritable Class BarChart3DFrm
             ' larger distance back to it.
             GetSplitContainer1().SplitterDistance = _lastHeight
 
-            GetSplitContainer2().SplitterDistance = ImageFactory.ScaleX(117)
+            SplitContainer2.SplitterDistance = ImageFactory.ScaleX(117)
 
             GetSplitContainer1().IsSplitterFixed = False
-            GetSplitContainer2().IsSplitterFixed = True
+            SplitContainer2.IsSplitterFixed = True
             GetSplitContainer().IsSplitterFixed = False
 
             GetSplitContainer().Panel1MinSize = GlobalSettings.DefaultUpdateCheckDays
@@ -106,8 +106,8 @@ Partial Public NotInheritable Class BarChart3DFrm
 
             If GlobalSettings.CurrentUserInfo.AutoSnapshotOnResize Then
                 'We are doing the snapshots so we need to adjust the shape and the panel size.
-                GetRectangleShape1().Location = New System.Drawing.Point(ImageFactory.ScaleX(GetRectangleShape1().Left), ImageFactory.[Get](GetRectangleShape1().Top) + 1)
-                GetRectangleShape1().Size = New System.Drawing.Size(ImageFactory.ScaleX(GetRectangleShape1().Width), ImageFactory.[Get](GetRectangleShape1().Height))
+                rectangleShape1.Location = New System.Drawing.Point(ImageFactory.ScaleX(rectangleShape1.Left), ImageFactory.[Get](rectangleShape1.Top) + 1)
+                rectangleShape1.Size = New System.Drawing.Size(ImageFactory.ScaleX(rectangleShape1.Width), ImageFactory.[Get](rectangleShape1.Height))
                 ImageFactory.SetSnapshotHeight(Me, ChartStyleComboBox.Height + 2)
             End If
 
@@ -124,13 +124,13 @@ Partial Public NotInheritable Class BarChart3DFrm
 
         ChartHelpers.ApplyChartDock(GlobalSettings.ShowYAxis, ChartControl, False, 0)
 
-        Dim resultPanel As Panel = GetResultPanel()
-        Dim orangeButton As RenlevoControls.ButtonOrange = GetOrangeButton()
-        Dim viewMenuItem As ToolStripMenuItem = GetViewMenuItem()
+        Dim resultPanel As Panel = ResultPanel
+        Dim orangeButton As RenlevoControls.ButtonOrange = OrangeButton
+        Dim viewMenuItem As ToolStripMenuItem = ViewMenuItem
         CurveFitting.AddVideoMenuItems(resultPanel, orangeButton, viewMenuItem)
-        SetViewMenuItem(viewMenuItem)
+        ViewMenuItem = viewMenuItem
         ClickableOrangeButton = orangeButton
-        SetResultPanel(CType(resultPanel, RenlevoControls.PanelNC))
+        ResultPanel = CType(resultPanel, RenlevoControls.PanelNC)
 
         ' The 3D preview window is sized, docked, given the form type and a clone of the layout,
         ' and shown only when LegendColumns is 1.
@@ -192,7 +192,7 @@ Partial Public NotInheritable Class BarChart3DFrm
         If Not _hasChanges Then
             splitContainer = GetSplitContainer1()
             ChartHelpers.SetSplitPanelCollapse(_lastWidth, splitContainer)
-            SetSplitContainer1(splitContainer)
+            SplitContainer1 = splitContainer
         End If
         splitContainer = GetSplitContainer()
         ChartHelpers.UpdateSplitFixedPanel(splitContainer)
@@ -223,7 +223,7 @@ Partial Public NotInheritable Class BarChart3DFrm
             _lastWidth = GetSplitContainer1().SplitterDistance
             Dim splitContainer As SplitContainer = GetSplitContainer1()
             ChartHelpers.SetSplitPanelCollapse(_lastWidth, splitContainer)
-            SetSplitContainer1(splitContainer)
+            SplitContainer1 = splitContainer
         End If
 
     End Sub

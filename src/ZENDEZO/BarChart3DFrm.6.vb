@@ -31,76 +31,76 @@ Partial Public NotInheritable Class BarChart3DFrm
 
 #Region "Labs Start"
 
-            Case get_CancelButton().Name
+            Case CancelButton.Name
                 ' ActiveTopicId is set before each dialog opens, so the value for that button is
                 ' current while the dialog runs.
                 ActiveTopicId = 101
                 AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank0, 0, StringTable.ReadString(47473), Chart.Labs.Title1(3), FormType)
 
-            Case get_CloseButton().Name
+            Case CloseButton.Name
                 ActiveTopicId = 102
                 AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank0, 0, StringTable.ReadString(47510), Chart.Labs.Title2(3), FormType)
 
-            Case get_PrintButton().Name
+            Case PrintButton.Name
                 ActiveTopicId = 103
                 AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank0, 0, StringTable.ReadString(47547), Chart.Labs.Title1(2), FormType)
 
-            Case get_ApplyButton().Name
+            Case ApplyButton.Name
                 ActiveTopicId = 104
                 AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank0, 0, StringTable.ReadString(47590), Chart.Labs.Title2(2), FormType)
 
 
-            Case GetButton03().Name
+            Case Button03.Name
                 ActiveTopicId = 109
                 AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank2, 2, StringTable.ReadString(76580), Chart.Axis(0).Label, FormType)
 
-            Case GetButton01().Name
+            Case Button01.Name
                 ActiveTopicId = 110
                 AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank2, 2, StringTable.ReadString(76651), Chart.Axis(1).Label, FormType)
 
-            Case GetButton07().Name
+            Case Button07.Name
                 ActiveTopicId = 111
                 ' The caption is built from three parts with LabelTexts in the middle. Axes 3 and
                 ' 2 use LabelTexts(7) and axis 4 uses LabelTexts(8), so reordering LabelTexts
                 ' changes these captions.
                 AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank1, 0, StringTable.ReadString(76720) & LabelTexts(7) & StringTable.ReadString(49740), Chart.Axis(3).Label, FormType)
 
-            Case GetButton05().Name
+            Case Button05.Name
                 ActiveTopicId = 112
                 AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank1, 0, StringTable.ReadString(76731) & LabelTexts(7) & StringTable.ReadString(49740), Chart.Axis(2).Label, FormType)
 
-            Case GetButton13().Name
+            Case Button13.Name
                 ActiveTopicId = 119
                 AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank3, 0, StringTable.ReadString(76731) & LabelTexts(8) & StringTable.ReadString(49740), Chart.Axis(4).Label, FormType)
 
-            Case GetHelpButton().Name
+            Case HelpButton.Name
                 ActiveTopicId = 113
                 ' Reference labels use target Rank5 with 13 for axes 0 and 1, and Rank4 or Rank6
                 ' with 3 for axes 2 to 4. The target and number must be kept together when copying
                 ' a case.
                 AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank5, 13, StringTable.ReadString(76744), Chart.Axis(0).Ref.Label, FormType)
 
-            Case GetPrintButton().Name
+            Case PrintButton.Name
                 ActiveTopicId = 114
                 AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank5, 13, StringTable.ReadString(76835), Chart.Axis(1).Ref.Label, FormType)
 
-            Case GetButton3().Name
+            Case Button3.Name
                 ActiveTopicId = 115
                 AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank4, 3, StringTable.ReadString(76720) & LabelTexts(7) & StringTable.ReadString(76924), Chart.Axis(3).Ref.Label, FormType)
 
-            Case GetButton5().Name
+            Case Button5.Name
                 ActiveTopicId = 116
                 AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank4, 3, StringTable.ReadString(76731) & LabelTexts(7) & StringTable.ReadString(76924), Chart.Axis(2).Ref.Label, FormType)
 
-            Case GetSlot41().Name
+            Case Slot41.Name
                 ActiveTopicId = 120
                 AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank6, 3, StringTable.ReadString(76731) & LabelTexts(8) & StringTable.ReadString(76924), Chart.Axis(4).Ref.Label, FormType)
 
-            Case GetButton4().Name
+            Case Button4.Name
                 ActiveTopicId = 117
                 AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank7, 3, StringTable.ReadString(48201), Chart.Legend.Label, FormType)
 
-            Case GetButton6().Name
+            Case Button6.Name
                 ActiveTopicId = 118
                 AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank7, 3, StringTable.ReadString(48244), Chart.Legend.Label2, FormType)
 
@@ -111,109 +111,109 @@ Partial Public NotInheritable Class BarChart3DFrm
                 ActiveTopicId = 1
                 r = GetButtonNC5()
                 AxisHelper.TextLineFormUsed(r, Chart.Labs.Title1(3), StringTable.ReadString(48287), FormType)
-                SetButtonNC5(CType(r, ButtonNC))
+                ButtonNC5 = CType(r, ButtonNC)
 
             Case GetButtonNC7().Name
                 ActiveTopicId = 2
                 r = GetButtonNC7()
                 AxisHelper.TextLineFormUsed(r, Chart.Labs.Title2(3), StringTable.ReadString(48354), FormType)
-                SetButtonNC7(CType(r, ButtonNC))
+                ButtonNC7 = CType(r, ButtonNC)
 
-            Case get_OkButton().Name
+            Case OkButton.Name
                 ActiveTopicId = 3
-                r = get_OkButton()
+                r = OkButton
                 AxisHelper.TextLineFormUsed(r, Chart.Labs.Title1(2), StringTable.ReadString(48421), FormType)
-                set_OkButton(CType(r, ButtonNC))
+                OkButton = CType(r, ButtonNC)
 
             Case GetButtonNC6().Name
                 ActiveTopicId = 4
                 r = GetButtonNC6()
                 AxisHelper.TextLineFormUsed(r, Chart.Labs.Title2(2), StringTable.ReadString(48494), FormType)
-                SetButtonNC6(CType(r, ButtonNC))
+                ButtonNC6 = CType(r, ButtonNC)
 
             Case GetButton52().Name
                 ActiveTopicId = 9
                 r = GetButton52()
                 AxisHelper.TextLineFormUsed(r, Chart.Legend.Label, StringTable.ReadString(48847), FormType)
-                SetButton5(CType(r, ButtonNC))
+                Button5 = CType(r, ButtonNC)
 
             Case GetButton7().Name
                 ActiveTopicId = 34
                 r = GetButton7()
                 AxisHelper.TextLineFormUsed(r, Chart.Legend.Label2, StringTable.ReadString(48910), FormType)
-                SetButton7(CType(r, ButtonNC))
+                Button7 = CType(r, ButtonNC)
 
             Case GetPreviewButton().Name
                 ActiveTopicId = 10
                 r = GetPreviewButton()
                 AxisHelper.TextLineFormUsed(r, Chart.Axis(0).Ref.Label, StringTable.ReadString(76971), FormType)
-                SetPreviewButton(CType(r, ButtonNC))
+                PreviewButton = CType(r, ButtonNC)
 
             Case GetButton32().Name
                 ActiveTopicId = 61
                 r = GetButton32()
                 AxisHelper.TextLineFormUsed(r, Chart.DataLabel, StringTable.ReadString(52164), FormType)
-                SetButton3(CType(r, ButtonNC))
+                Button3 = CType(r, ButtonNC)
 
             Case GetCloseButton().Name
                 ActiveTopicId = 11
                 r = GetCloseButton()
                 AxisHelper.TextLineFormUsed(r, Chart.Axis(1).Ref.Label, StringTable.ReadString(77082), FormType)
-                SetCloseButton(CType(r, ButtonNC))
+                CloseButton = CType(r, ButtonNC)
 
             Case GetButton42().Name
                 ActiveTopicId = 12
                 r = GetButton42()
                 AxisHelper.TextLineFormUsed(r, Chart.Axis(3).Ref.Label, StringTable.ReadString(76720) & LabelTexts(7) & StringTable.ReadString(77191), FormType)
-                SetButton42(CType(r, ButtonNC))
+                Button42 = CType(r, ButtonNC)
 
             Case GetButton62().Name
                 ActiveTopicId = 13
                 r = GetButton62()
                 AxisHelper.TextLineFormUsed(r, Chart.Axis(2).Ref.Label, StringTable.ReadString(76731) & LabelTexts(7) & StringTable.ReadString(77191), FormType)
-                SetButton6(CType(r, ButtonNC))
+                Button6 = CType(r, ButtonNC)
 
             Case GetSlot42().Name
                 ActiveTopicId = 60
                 r = GetSlot42()
                 AxisHelper.TextLineFormUsed(r, Chart.Axis(4).Ref.Label, StringTable.ReadString(76731) & LabelTexts(8) & StringTable.ReadString(77191), FormType)
-                SetSlot42(CType(r, ButtonNC))
+                Slot42 = CType(r, ButtonNC)
 
             Case GetButton04().Name
                 ActiveTopicId = 14
                 r = GetButton04()
                 AxisHelper.TextLineFormUsed(r, Chart.Axis(0).Label, StringTable.ReadString(77258), FormType)
-                SetButton04(CType(r, ButtonNC))
+                Button04 = CType(r, ButtonNC)
 
             Case GetButton02().Name
                 ActiveTopicId = 15
                 r = GetButton02()
                 AxisHelper.TextLineFormUsed(r, Chart.Axis(1).Label, StringTable.ReadString(77359), FormType)
-                SetButton02(CType(r, ButtonNC))
+                Button02 = CType(r, ButtonNC)
 
             Case GetButton08().Name
                 ActiveTopicId = 16
                 r = GetButton08()
                 AxisHelper.TextLineFormUsed(r, Chart.Axis(3).Label, StringTable.ReadString(76720) & LabelTexts(7) & StringTable.ReadString(49767), FormType)
-                SetButton08(CType(r, ButtonNC))
+                Button08 = CType(r, ButtonNC)
 
             Case GetButton06().Name
                 ActiveTopicId = 17
                 r = GetButton06()
                 AxisHelper.TextLineFormUsed(r, Chart.Axis(2).Label, StringTable.ReadString(76731) & LabelTexts(7) & StringTable.ReadString(49767), FormType)
-                SetButton06(CType(r, ButtonNC))
+                Button06 = CType(r, ButtonNC)
 
             Case GetButton2().Name
                 ActiveTopicId = 18
                 r = GetButton2()
                 AxisHelper.TextLineFormUsed(r, Chart.Axis(4).Label, StringTable.ReadString(76731) & LabelTexts(8) & StringTable.ReadString(49767), FormType)
-                SetButton23(CType(r, ButtonNC))
+                Button23 = CType(r, ButtonNC)
 
             Case GetBtnGLabelFont().Name
                 ActiveTopicId = 19
                 r = GetBtnGLabelFont()
                 AxisHelper.TextLineFormUsed(r, Chart.Legend.GLab(0).TxT, StringTable.ReadString(49581), FormType)
-                SetBtnGLabelFont(CType(r, ButtonNC))
+                BtnGLabelFont = CType(r, ButtonNC)
 
             Case GetBtnGLabelFontI().Name
                 ActiveTopicId = 21
@@ -293,21 +293,21 @@ Partial Public NotInheritable Class BarChart3DFrm
                 ' bar line is edited against the symbol groups.
                 AxisHelper.ShowLineFormDialog(StringTable.ReadString(78079), Chart.BarS.ConnectBetweenMeans.Line, Chart.BarS.ConnectBetweenMeans.LineAddEnds, True, StringTable.ReadString(78124), Enums._SourceType.Fills, Chart.BarS.FillGroups, FormType)
 
-            Case get_ButtonThird().Name
+            Case ButtonThird.Name
                 ActiveTopicId = 557
                 AxisHelper.ShowLineFormDialog(StringTable.ReadString(78149), Chart.BarS.Border.Line, Chart.BarS.Border.LineAddEnds, True, StringTable.ReadString(78172), Enums._SourceType.Fills, Chart.BarS.FillGroups, FormType)
 
-            Case get_ButtonFirst().Name
+            Case ButtonFirst.Name
                 ActiveTopicId = 558
                 AxisHelper.ShowLineFormDialog(StringTable.ReadString(78191), Chart.BarS.Line.Line, Chart.BarS.Line.LineAddEnds, True, StringTable.ReadString(9382), Enums._SourceType.Symbols, Chart.BarS.SymGroups, FormType)
 
-            Case get_ButtonFourth().Name
+            Case ButtonFourth.Name
                 ActiveTopicId = 559
                 ' Symbols and fills are edited per group through the group collections rather than
                 ' per bar.
                 AxisHelper.ShowSymbolFormatDialog(StringTable.ReadString(52278), Chart.BarS.SymGroups, FormType)
 
-            Case get_ButtonSecond().Name
+            Case ButtonSecond.Name
                 ActiveTopicId = 560
                 AxisHelper.ShowFillDialog(StringTable.ReadString(78172), Chart.BarS.FillGroups, FormType)
 
@@ -319,7 +319,7 @@ Partial Public NotInheritable Class BarChart3DFrm
 
             ' The list is 0-based and GroupOrder is read from 1, so j is the GroupOrder slot of
             ' the selected row. A j of 0 (no selection) or 1 (top row) leaves the order unchanged.
-            Case GetButton23().Name
+            Case Button23.Name
                 j = GetListBoxGroupLegend().SelectedIndex + 1
                 Select Case j
                     Case 0, 1
@@ -336,7 +336,7 @@ Partial Public NotInheritable Class BarChart3DFrm
                         _isDirty = True
                 End Select
 
-            Case GetButton12().Name
+            Case Button12.Name
                 m = Chart.NumSyms
                 n = GetListBoxGroupLegend().SelectedIndex + 1
                 ' An n equal to NumSyms is the bottom row and is left alone. Any other n swaps
@@ -352,20 +352,20 @@ Partial Public NotInheritable Class BarChart3DFrm
                         _isDirty = True
                 End Select
 
-            Case GetSecondaryButton().Name
+            Case SecondaryButton.Name
                 ' PerformClick raises that button's Click only when the button can be selected,
                 ' meaning it is enabled and visible. The chart is still redrawn below either way.
-                Call GetClickButton().PerformClick()
+                Call ClickButton.PerformClick()
 
-            Case get_ButtonControl02().Name
+            Case ButtonControl02.Name
                 ' This reloads the layout values and does not apply defaults; the redraw below
                 ' shows the result.
                 LoadLayoutValues(False)
 
-            Case GetPrimaryButton().Name
+            Case PrimaryButton.Name
                 ApplyDefaultSettings(False)
 
-            Case get_ButtonControl01().Name
+            Case ButtonControl01.Name
                 ApplyAlternateSettings(False)
 
 #End Region

@@ -37,8 +37,8 @@ Partial Public NotInheritable Class BarChart3DFrm
             ElseIf Sname = GetComboBox13().Name Then 'Top Axis Label
                 Chart.Axis(4).Label.Text = GetComboBox13().Text
 
-            ElseIf Sname = get_ChartStyleComboBox().Name Then 'Title
-                Chart.Labs.Title1(3).Text = get_ChartStyleComboBox().Text
+            ElseIf Sname = ChartStyleComboBox.Name Then 'Title
+                Chart.Labs.Title1(3).Text = ChartStyleComboBox.Text
 
             ElseIf Sname = GetComboBoxNC6().Name Then 'Subtitle
                 Chart.Labs.Title2(3).Text = GetComboBoxNC6().Text
@@ -84,17 +84,17 @@ Partial Public NotInheritable Class BarChart3DFrm
             ElseIf Sname = GetSlot54().Name OrElse Sname = GetSlot51().Name Then
                 Chart.Axis(4).CrossesAxis = GetSlot54().Text + ":" + GetSlot51().Text
 
-            ElseIf Sname = get_ComboBoxSecond().Name Then 'Y min
+            ElseIf Sname = ComboBoxSecond.Name Then 'Y min
                 _groupsChanged = 1
-                NumberParser.ParseNumberOrZero(get_ComboBoxSecond().Text, Chart.Ex.YMin)
+                NumberParser.ParseNumberOrZero(ComboBoxSecond.Text, Chart.Ex.YMin)
 
 
-            ElseIf Sname = get_ComboBoxThird().Name Then 'Y max
+            ElseIf Sname = ComboBoxThird.Name Then 'Y max
                 _groupsChanged = 1
-                NumberParser.ParseNumberOrZero(get_ComboBoxThird().Text, Chart.Ex.YMax)
+                NumberParser.ParseNumberOrZero(ComboBoxThird.Text, Chart.Ex.YMax)
 
-            ElseIf Sname = get_ComboBoxFirst().Name Then 'Reference Values
-                Chart.ReferenceValueFrame.Txt = Trim(get_ComboBoxFirst().Text)
+            ElseIf Sname = ComboBoxFirst.Name Then 'Reference Values
+                Chart.ReferenceValueFrame.Txt = Trim(ComboBoxFirst.Text)
             End If
             RenderChart(False)
         End If

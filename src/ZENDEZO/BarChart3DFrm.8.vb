@@ -13,10 +13,10 @@ If _eventsWired Then
 	' The first matching Case wins, so control names must be unique. A name not listed falls
 	' through and the chart is still redrawn.
 	Select Case Text
-		Case get_SpinBoxFirst().Name
+		Case SpinBoxFirst.Name
 			' Convert.ToInt32 rounds a fractional value half to even, so 2.5 gives 2 and 3.5 gives
 			' 4.
-			Chart.WidthPercent = Convert.ToInt32(get_SpinBoxFirst().Value)
+			Chart.WidthPercent = Convert.ToInt32(SpinBoxFirst.Value)
 		Case GetSpinBox1().Name
 			Chart.DepthPercent = Convert.ToInt32(GetSpinBox1().Value)
 
@@ -75,48 +75,48 @@ If _eventsWired Then
 			' This is set to 1 before the count is assigned and is never cleared in this handler.
 			_groupsChanged = 1
 			Chart.Ex.NumGroups = Convert.ToInt32(GetSpinBox().Value)
-		Case get_SpinBoxSecond().Name
+		Case SpinBoxSecond.Name
 			_groupsChanged = 1
-			Chart.Ex.NumSubGroups = Convert.ToInt32(get_SpinBoxSecond().Value)
+			Chart.Ex.NumSubGroups = Convert.ToInt32(SpinBoxSecond.Value)
 
-		Case get_SpinBox7().Name
+		Case SpinBox7.Name
 			With Chart.Wall(0)
-				.Transparency = Convert.ToInt32(get_SpinBox7().Value)
+				.Transparency = Convert.ToInt32(SpinBox7.Value)
 			End With
-		Case get_SpinBox5().Name
+		Case SpinBox5.Name
 			With Chart.Wall(1)
-				.Transparency = Convert.ToInt32(get_SpinBox5().Value)
+				.Transparency = Convert.ToInt32(SpinBox5.Value)
 			End With
-		Case get_SpinBox3().Name
+		Case SpinBox3.Name
 			With Chart.Wall(2)
-				.Transparency = Convert.ToInt32(get_SpinBox3().Value)
+				.Transparency = Convert.ToInt32(SpinBox3.Value)
 			End With
-		Case get_SpinBox1().Name
+		Case SpinBox1.Name
 			With Chart.Wall(3)
-				.Transparency = Convert.ToInt32(get_SpinBox1().Value)
+				.Transparency = Convert.ToInt32(SpinBox1.Value)
 			End With
-		Case get_SpinBoxControl01().Name
+		Case SpinBoxControl01.Name
 			With Chart.Wall(4)
-				.Transparency = Convert.ToInt32(get_SpinBoxControl01().Value)
+				.Transparency = Convert.ToInt32(SpinBoxControl01.Value)
 			End With
-		Case get_SpinBoxControl03().Name
+		Case SpinBoxControl03.Name
 			With Chart.Wall(5)
-				.Transparency = Convert.ToInt32(get_SpinBoxControl03().Value)
+				.Transparency = Convert.ToInt32(SpinBoxControl03.Value)
 			End With
 
-		Case get_SpinBox8().Name
+		Case SpinBox8.Name
 			' This is the wall's fill transparency, separate from the wall transparency set above.
-			Chart.Wall(0).FillFormat.Transparency = Convert.ToInt32(get_SpinBox8().Value)
-		Case get_SpinBox6().Name
-			Chart.Wall(1).FillFormat.Transparency = Convert.ToInt32(get_SpinBox6().Value)
-		Case get_SpinBox4().Name
-			Chart.Wall(2).FillFormat.Transparency = Convert.ToInt32(get_SpinBox4().Value)
-		Case get_SpinBox2().Name
-			Chart.Wall(3).FillFormat.Transparency = Convert.ToInt32(get_SpinBox2().Value)
-		Case get_SpinBoxControl02().Name
-			Chart.Wall(4).FillFormat.Transparency = Convert.ToInt32(get_SpinBoxControl02().Value)
-		Case get_SpinBoxControl04().Name
-			Chart.Wall(5).FillFormat.Transparency = Convert.ToInt32(get_SpinBoxControl04().Value)
+			Chart.Wall(0).FillFormat.Transparency = Convert.ToInt32(SpinBox8.Value)
+		Case SpinBox6.Name
+			Chart.Wall(1).FillFormat.Transparency = Convert.ToInt32(SpinBox6.Value)
+		Case SpinBox4.Name
+			Chart.Wall(2).FillFormat.Transparency = Convert.ToInt32(SpinBox4.Value)
+		Case SpinBox2.Name
+			Chart.Wall(3).FillFormat.Transparency = Convert.ToInt32(SpinBox2.Value)
+		Case SpinBoxControl02.Name
+			Chart.Wall(4).FillFormat.Transparency = Convert.ToInt32(SpinBoxControl02.Value)
+		Case SpinBoxControl04.Name
+			Chart.Wall(5).FillFormat.Transparency = Convert.ToInt32(SpinBoxControl04.Value)
 
 		Case GetSlot10().Name
 			Chart.FillStrip(0).FillFormat.Transparency = Convert.ToInt32(GetSlot10().Value)
@@ -130,16 +130,16 @@ If _eventsWired Then
 			Chart.Layout3D.Aspect2 = Convert.ToDouble(GetWidthSpinBox().Value)
 		Case GetHeightSpinBox().Name
 			Chart.Layout3D.Depth = Convert.ToDouble(GetHeightSpinBox().Value)
-		Case get_SpinBoxControl05().Name
-			Chart.Layout3D.Size = Convert.ToDouble(get_SpinBoxControl05().Value)
-		Case get_SpinBoxControl06().Name
-			Chart.Layout3D.ScaleX = Convert.ToDouble(get_SpinBoxControl06().Value)
-		Case get_SpinBoxControl08().Name
-			Chart.Layout3D.ScaleY = Convert.ToDouble(get_SpinBoxControl08().Value)
-		Case get_SpinBoxControl09().Name
-			Chart.Layout3D.ScaleZ = Convert.ToDouble(get_SpinBoxControl09().Value)
-		Case get_SpinBoxControl07().Name
-			Chart.Layout3D.Distance = Convert.ToDouble(get_SpinBoxControl07().Value)
+		Case SpinBoxControl05.Name
+			Chart.Layout3D.Size = Convert.ToDouble(SpinBoxControl05.Value)
+		Case SpinBoxControl06.Name
+			Chart.Layout3D.ScaleX = Convert.ToDouble(SpinBoxControl06.Value)
+		Case SpinBoxControl08.Name
+			Chart.Layout3D.ScaleY = Convert.ToDouble(SpinBoxControl08.Value)
+		Case SpinBoxControl09.Name
+			Chart.Layout3D.ScaleZ = Convert.ToDouble(SpinBoxControl09.Value)
+		Case SpinBoxControl07.Name
+			Chart.Layout3D.Distance = Convert.ToDouble(SpinBoxControl07.Value)
 
 		Case GetSpinBox12().Name
 			Chart.ReferenceValueFillTransparency = Convert.ToInt32(GetSpinBox12().Value)

@@ -11,27 +11,15 @@ Partial Public NotInheritable Class BarChart3DFrm
     Friend WithEvents _tsm210 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _tsm211 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _spinNumGrp1s As RenlevoControls.SpinBoxNC
-    Friend WithEvents _label169 As RenlevoControls.LabelNC
     Friend WithEvents _checkLegendSymbolDisplay As RenlevoControls.CheckBoxNC
-    Friend WithEvents _timer1 As System.Windows.Forms.Timer
-    Friend WithEvents _splitContainer3 As System.Windows.Forms.SplitContainer
-    Friend WithEvents _panelBlueBorder4 As RenlevoControls.PanelBlueBorder
-    Friend WithEvents _panelNc104 As RenlevoControls.PanelNC
     Friend WithEvents _panelPicBox As RenlevoControls.PanelNC
     Friend WithEvents _checkExActualSize As RenlevoControls.CheckBoxNC
     Friend WithEvents _panelCurvedExHide As RenlevoControls.PanelCurvedNC
     Friend WithEvents _btnExHide As RenlevoControls.ButtonNC
-    Friend WithEvents _panelNc108 As RenlevoControls.PanelNC
-    Friend WithEvents _panelBlueBorder6 As RenlevoControls.PanelBlueBorder
-    Friend WithEvents _panelNc105 As RenlevoControls.PanelNC
     Friend WithEvents _btnDetach As RenlevoControls.ButtonNC
-    Friend WithEvents _panelNc110 As RenlevoControls.PanelNC
     Friend WithEvents _richTextBoxNotes As System.Windows.Forms.RichTextBox
-    Friend WithEvents _panelNc112 As RenlevoControls.PanelNC
-    Friend WithEvents _menuStrip1 As MenuStrip
     Private WithEvents _menuFile As ToolStripMenuItem
     Private WithEvents _menuFileNew As ToolStripMenuItem
-    Friend WithEvents _toolStripMenuItem1 As ToolStripSeparator
     Private WithEvents _menuFileLoad As ToolStripMenuItem
     Private WithEvents _menuFileSave As ToolStripMenuItem
     Private WithEvents _mnuFile15 As ToolStripSeparator
