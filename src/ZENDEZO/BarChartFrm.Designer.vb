@@ -371,7 +371,7 @@ Partial Public NotInheritable Class BarChartFrm
     Friend WithEvents RadioButton104 As RenlevoControls.RadioButtonNC
     Friend WithEvents ComboBox094 As RenlevoControls.ComboBoxNC
     Friend WithEvents ComboBox098 As RenlevoControls.ComboBoxNC
-    Friend WithEvents RoundedPanel As RenlevoControls.PanelNC
+    Friend WithEvents RoundedPanel As RenlevoControls.PanelCurvedNC
     Friend WithEvents OptionsPanel As RenlevoControls.PanelNC
     Friend WithEvents MainSplitter As System.Windows.Forms.SplitContainer
     Friend WithEvents ShowLegendCheckBox2 As RenlevoControls.CheckBoxNC
@@ -2246,7 +2246,7 @@ Partial Public NotInheritable Class BarChartFrm
         Me.RadioButton104 = New RenlevoControls.RadioButtonNC()
         Me.ComboBox094 = New RenlevoControls.ComboBoxNC()
         Me.ComboBox098 = New RenlevoControls.ComboBoxNC()
-        Me.RoundedPanel = New RenlevoControls.PanelNC()
+        Me.RoundedPanel = New RenlevoControls.PanelCurvedNC()
         Me.OptionsPanel = New RenlevoControls.PanelNC()
         Me.MainSplitter = New System.Windows.Forms.SplitContainer()
         Me.ShowLegendCheckBox2 = New RenlevoControls.CheckBoxNC()
