@@ -30,7 +30,7 @@ Partial Public NotInheritable Class HistogramFrm
     Private _intSetting27 As Integer = 0
 
     Public Sub New()
-        InitializeComponent()
+        InitializeDesignerComponent()
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()>

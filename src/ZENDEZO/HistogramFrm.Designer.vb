@@ -1203,7 +1203,7 @@ Partial Class HistogramFrm
 
     'NOTE: The following procedure is required by the Windows Form Designer
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub InitializeComponent()
+    Private Sub InitializeDesignerComponent()
         Me._components = New System.ComponentModel.Container()
         Me.comboXCrossesYTop = New RenlevoControls.ComboBoxNC()
         Me.panelNC47 = New RenlevoControls.PanelNC()
