@@ -114,22 +114,22 @@ Partial Class ContourPlotFrm
                 OperationCode = 1
                 cbutton2 = Button02
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Labs.Title1(2), StringTable.ReadString(48287), FormType)
-                Call set_Button02(DirectCast(cbutton2, ButtonNC))
+                Button02 = DirectCast(cbutton2, ButtonNC)
             Case Button04.Name
                 OperationCode = 2
                 cbutton2 = Button04
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Labs.Title2(2), StringTable.ReadString(48354), FormType)
-                Call set_Button04(DirectCast(cbutton2, ButtonNC))
+                Button04 = DirectCast(cbutton2, ButtonNC)
             Case Button05.Name
                 OperationCode = 3
                 cbutton2 = Button05
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Labs.Title1(3), StringTable.ReadString(48421), FormType)
-                Call set_Button05(DirectCast(cbutton2, ButtonNC))
+                Button05 = DirectCast(cbutton2, ButtonNC)
             Case Button03.Name
                 OperationCode = 4
                 cbutton2 = Button03
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Labs.Title2(3), StringTable.ReadString(48494), FormType)
-                Call set_Button03(DirectCast(cbutton2, ButtonNC))
+                Button03 = DirectCast(cbutton2, ButtonNC)
             Case Button11.Name
                 OperationCode = 5
                 cbutton2 = Button11
@@ -154,7 +154,7 @@ Partial Class ContourPlotFrm
                 OperationCode = 9
                 cbutton2 = Button01
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.Label, StringTable.ReadString(48847), FormType)
-                Call set_Button01(DirectCast(cbutton2, ButtonNC))
+                Button01 = DirectCast(cbutton2, ButtonNC)
             Case Button02().Name
                 OperationCode = 34
                 cbutton2 = Button02()
@@ -164,7 +164,7 @@ Partial Class ContourPlotFrm
                 OperationCode = 10
                 cbutton2 = Button12
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Axis(0).Ref.Label, StringTable.ReadString(48973), FormType)
-                Call set_Button12(DirectCast(cbutton2, ButtonNC))
+                Button12 = DirectCast(cbutton2, ButtonNC)
             Case ButtonFifteen.Name
                 OperationCode = 11
                 cbutton2 = ButtonFifteen
@@ -179,12 +179,12 @@ Partial Class ContourPlotFrm
                 OperationCode = 13
                 cbutton2 = Button13
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Axis(3).Ref.Label, StringTable.ReadString(49198), FormType)
-                Call set_Button13(DirectCast(cbutton2, ButtonNC))
+                Button13 = DirectCast(cbutton2, ButtonNC)
             Case Button06.Name
                 OperationCode = 14
                 cbutton2 = Button06
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Axis(0).Label, StringTable.ReadString(49277), FormType)
-                Call set_Button06(DirectCast(cbutton2, ButtonNC))
+                Button06 = DirectCast(cbutton2, ButtonNC)
             Case ButtonThirteen.Name
                 OperationCode = 15
                 cbutton2 = ButtonThirteen
@@ -194,7 +194,7 @@ Partial Class ContourPlotFrm
                 OperationCode = 16
                 cbutton2 = Button07
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Axis(2).Label, StringTable.ReadString(49429), FormType)
-                Call set_Button07(DirectCast(cbutton2, ButtonNC))
+                Button07 = DirectCast(cbutton2, ButtonNC)
             Case ButtonEleven.Name
                 OperationCode = 17
                 cbutton2 = ButtonEleven
@@ -204,7 +204,7 @@ Partial Class ContourPlotFrm
                 OperationCode = 18
                 cbutton2 = ContourButton01
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.GLab(0).TxT, StringTable.ReadString(49581), FormType)
-                Call set_ContourButton01(DirectCast(cbutton2, ButtonNC))
+                ContourButton01 = DirectCast(cbutton2, ButtonNC)
             Case ContourButton03.Name
                 OperationCode = 19
                 Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), ContourPlot.Legend.GLab(0).TxT, FormType)
@@ -236,7 +236,7 @@ Partial Class ContourPlotFrm
                 OperationCode = 26
                 cbutton2 = ContourButton05
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.VLab(0).TxT, StringTable.ReadString(49932), FormType)
-                Call set_ContourButton05(DirectCast(cbutton2, ButtonNC))
+                ContourButton05 = DirectCast(cbutton2, ButtonNC)
             Case ContourButton09.Name
                 OperationCode = 27
                 ' This uses the same row-to-index mapping, for VLab through _vLabOrder and
@@ -244,7 +244,7 @@ Partial Class ContourPlotFrm
                 m = _vLabOrder(CheckedList02().SelectedIndex + 1)
                 cbutton2 = ContourButton09
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.VLab(m).TxT, StringTable.ReadString(50023) & m.ToString & StringTable.ReadString(49767), FormType)
-                Call set_ContourButton09(DirectCast(cbutton2, ButtonNC))
+                ContourButton09 = DirectCast(cbutton2, ButtonNC)
             Case ContourButton04.Name
                 OperationCode = 28
                 Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), ContourPlot.Legend.VLab(0).TxT, FormType)
@@ -256,7 +256,7 @@ Partial Class ContourPlotFrm
                 OperationCode = 30
                 cbutton2 = ContourButton07
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.SLab(0).TxT, StringTable.ReadString(50121), FormType)
-                Call set_ContourButton07(DirectCast(cbutton2, ButtonNC))
+                ContourButton07 = DirectCast(cbutton2, ButtonNC)
             Case Button24.Name
                 OperationCode = 31
                 ' This uses the same row-to-index mapping, for SLab through _sLabOrder and
@@ -310,14 +310,14 @@ Partial Class ContourPlotFrm
                 ' The tick-mark editors pass 0 as the second-last argument for axes 0 and 1, and 1
                 ' for axes 2 and 3.
                 Call AxisHelper.EditTickmarks(iType2, cbutton2, ContourPlot.Axis(0).Line, ContourPlot.Axis(0).TickMajor, textname, 0, FormType)
-                Call set_Button10(DirectCast(cbutton2, ButtonNC))
+                Button10 = DirectCast(cbutton2, ButtonNC)
             Case Button11.Name
                 OperationCode = 202
                 iType2 = 0
                 cbutton2 = Button11
                 textname = StringTable.ReadString(50695)
                 Call AxisHelper.EditTickmarks(iType2, cbutton2, ContourPlot.Axis(0).Line, ContourPlot.Axis(0).TickMinor, textname, 0, FormType)
-                Call set_Button11(DirectCast(cbutton2, ButtonNC))
+                Button11 = DirectCast(cbutton2, ButtonNC)
             Case ButtonNineteen.Name
                 OperationCode = 203
                 iType2 = 0
@@ -338,14 +338,14 @@ Partial Class ContourPlotFrm
                 cbutton2 = Button09
                 textname = StringTable.ReadString(50846)
                 Call AxisHelper.EditTickmarks(iType2, cbutton2, ContourPlot.Axis(2).Line, ContourPlot.Axis(2).TickMajor, textname, 1, FormType)
-                Call set_Button09(DirectCast(cbutton2, ButtonNC))
+                Button09 = DirectCast(cbutton2, ButtonNC)
             Case Button08.Name
                 OperationCode = 206
                 iType2 = 0
                 cbutton2 = Button08
                 textname = StringTable.ReadString(50893)
                 Call AxisHelper.EditTickmarks(iType2, cbutton2, ContourPlot.Axis(2).Line, ContourPlot.Axis(2).TickMinor, textname, 1, FormType)
-                Call set_Button08(DirectCast(cbutton2, ButtonNC))
+                Button08 = DirectCast(cbutton2, ButtonNC)
             Case Button32.Name
                 OperationCode = 207
                 iType2 = 0
@@ -364,7 +364,7 @@ Partial Class ContourPlotFrm
                 OperationCode = 213
                 cbutton2 = Button49
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.ContourValLabs.RefVals(0).RefValTxt, StringTable.ReadString(137625), FormType)
-                Call set_Button49(DirectCast(cbutton2, ButtonNC))
+                Button49 = DirectCast(cbutton2, ButtonNC)
             Case Button48.Name
                 OperationCode = 215
                 Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(137662), ContourPlot.ContourValLabs.RefVals(0).RefValTxt, FormType)

@@ -302,10 +302,10 @@ Partial Class ContourPlotFrm
     Friend WithEvents ButtonNCSlot91 As RenlevoControls.ButtonNC
     Friend WithEvents ButtonNCSlot31 As RenlevoControls.ButtonNC
 
-    Friend Function GetHelpButton() As RenlevoControls.ButtonOrange
+    Friend Function GetHelpButton() As RenlevoControls.ButtonNC
         Return helpButton
     End Function
-    Friend Sub SetHelpButton(value As RenlevoControls.ButtonOrange)
+    Friend Sub SetHelpButton(value As RenlevoControls.ButtonNC)
         helpButton = value
     End Sub
     Friend Function GetSpinBox1() As RenlevoControls.SpinBoxNC
@@ -2161,7 +2161,7 @@ Partial Class ContourPlotFrm
         Me.menuHelpPlot = New System.Windows.Forms.ToolStripMenuItem()
         Me.panelHelp = New RenlevoControls.PanelNC()
         Me.menuFileCancel = New System.Windows.Forms.ToolStripMenuItem()
-        Me.helpButton = New RenlevoControls.ButtonOrange()
+        Me.helpButton = New RenlevoControls.ButtonNC()
         Me.panel12NcAlt2 = New RenlevoControls.PanelNC()
         Me.spinGLabelLineWidth = New RenlevoControls.SpinBoxNC()
         Me.spinGLabelLineWidthI = New RenlevoControls.SpinBoxNC()

@@ -17,7 +17,7 @@ Namespace ZENDEZO
         ''' </summary>
         Friend WithEvents panelHelp As RenlevoControls.PanelNC
         Friend WithEvents menuFileCancel As System.Windows.Forms.ToolStripMenuItem
-        Friend WithEvents helpButton As RenlevoControls.ButtonOrange
+        Friend WithEvents helpButton As RenlevoControls.ButtonNC
         Friend WithEvents panel12NcAlt2 As RenlevoControls.PanelNC
         Friend WithEvents spinGLabelLineWidth As RenlevoControls.SpinBoxNC
         Friend WithEvents spinGLabelLineWidthI As RenlevoControls.SpinBoxNC
