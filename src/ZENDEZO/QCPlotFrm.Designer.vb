@@ -449,9 +449,7 @@ Partial Class QCPlotFrm
     Friend WithEvents TLabLayoutCheckBox As RenlevoControls.CheckBoxNC
     Friend WithEvents TLabLayoutButton As RenlevoControls.ButtonNC
     Friend WithEvents TLabWidthCheckBox As RenlevoControls.CheckBoxNC
-    Friend WithEvents SpinBoxNc1 As RenlevoControls.SpinBoxNC
     Friend WithEvents TLabLengthCheckBox As RenlevoControls.CheckBoxNC
-    Friend WithEvents SpinBoxNc2 As RenlevoControls.SpinBoxNC
     Friend WithEvents OptTitle1 As RenlevoControls.ButtonNC
     Friend WithEvents OptTitle2 As RenlevoControls.ButtonNC
     Friend WithEvents OptTitle3 As RenlevoControls.ButtonNC
@@ -555,9 +553,6 @@ Partial Class QCPlotFrm
     End Function
     Friend Function GetCheckedListTwo() As System.Windows.Forms.CheckedListBox
         Return CheckedListTwo
-    End Function
-    Friend Function GetPanelNc11() As RenlevoControls.PanelNC
-        Return PanelNc11
     End Function
     Friend Function GetPanelNc10() As RenlevoControls.PanelNC
         Return PanelNC10
@@ -2540,9 +2535,7 @@ Partial Class QCPlotFrm
         Me.TLabLayoutCheckBox = New RenlevoControls.CheckBoxNC()
         Me.TLabLayoutButton = New RenlevoControls.ButtonNC()
         Me.TLabWidthCheckBox = New RenlevoControls.CheckBoxNC()
-        Me.SpinBoxNc1 = New RenlevoControls.SpinBoxNC()
         Me.TLabLengthCheckBox = New RenlevoControls.CheckBoxNC()
-        Me.SpinBoxNc2 = New RenlevoControls.SpinBoxNC()
         Me.OptTitle1 = New RenlevoControls.ButtonNC()
         Me.OptTitle2 = New RenlevoControls.ButtonNC()
         Me.OptTitle3 = New RenlevoControls.ButtonNC()
@@ -4389,9 +4382,7 @@ Partial Class QCPlotFrm
         Me.TLabLayoutCheckBox.Name = "TLabLayoutCheckBox"
         Me.TLabLayoutButton.Name = "TLabLayoutButton"
         Me.TLabWidthCheckBox.Name = "TLabWidthCheckBox"
-        Me.SpinBoxNc1.Name = "SpinBoxNc1"
         Me.TLabLengthCheckBox.Name = "TLabLengthCheckBox"
-        Me.SpinBoxNc2.Name = "SpinBoxNc2"
         Me.OptTitle1.Name = "OptTitle1"
         Me.OptTitle2.Name = "OptTitle2"
         Me.OptTitle3.Name = "OptTitle3"
@@ -6247,9 +6238,7 @@ Partial Class QCPlotFrm
         Me.Controls.Add(Me.TLabLayoutCheckBox)
         Me.Controls.Add(Me.TLabLayoutButton)
         Me.Controls.Add(Me.TLabWidthCheckBox)
-        Me.Controls.Add(Me.SpinBoxNc1)
         Me.Controls.Add(Me.TLabLengthCheckBox)
-        Me.Controls.Add(Me.SpinBoxNc2)
         Me.Controls.Add(Me.OptTitle1)
         Me.Controls.Add(Me.OptTitle2)
         Me.Controls.Add(Me.OptTitle3)
