@@ -1518,7 +1518,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
     Friend WithEvents GridLine1aPanel As RenlevoControls.PanelNC
     Friend WithEvents GridLine2aPanel As RenlevoControls.PanelNC
     Friend WithEvents ButtonNC2 As RenlevoControls.ButtonNC
-    Friend WithEvents PanelCurvedNC1 As RenlevoControls.PanelNC
+    Friend WithEvents PanelCurvedNC1 As RenlevoControls.PanelCurvedNC
     Friend WithEvents ButtonAfterFunc As RenlevoControls.ButtonNC
     Friend WithEvents CheckBoxCheck As RenlevoControls.CheckBoxNC
     Friend WithEvents PrintMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -3802,7 +3802,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
         Me.GridLine1aPanel = New RenlevoControls.PanelNC()
         Me.GridLine2aPanel = New RenlevoControls.PanelNC()
         Me.ButtonNC2 = New RenlevoControls.ButtonNC()
-        Me.PanelCurvedNC1 = New RenlevoControls.PanelNC()
+        Me.PanelCurvedNC1 = New RenlevoControls.PanelCurvedNC()
         Me.ButtonAfterFunc = New RenlevoControls.ButtonNC()
         Me.CheckBoxCheck = New RenlevoControls.CheckBoxNC()
         Me.PrintMenuItem = New System.Windows.Forms.ToolStripMenuItem()
