@@ -56,8 +56,8 @@ Partial Public NotInheritable Class ParetoFrm
 
             Case CheckBox16.Name : CB = CheckBox16 : P = Panel022 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Axis(0).Line.Active) : SetPanel02(CType(P, PanelNC)) : SetCheckBox16(CType(CB, CheckBoxNC))
             Case CheckBox15.Name : CB = CheckBox15 : P = Panel7 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Axis(1).Line.Active) : SetPanel7(CType(P, PanelNC)) : SetCheckBox15(CType(CB, CheckBoxNC))
-            Case CheckBox24.Name : CB = CheckBox24 : P = PanelNc13 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Axis(2).Line.Active) : set_PanelNc13(CType(P, PanelNC)) : SetCheckBox24(CType(CB, CheckBoxNC))
-            Case CheckBox23.Name : CB = CheckBox23 : P = PanelNc12 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Axis(3).Line.Active) : set_PanelNc12(CType(P, PanelNC)) : SetCheckBox23(CType(CB, CheckBoxNC))
+            Case CheckBox24.Name : CB = CheckBox24 : P = PanelNc13 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Axis(2).Line.Active) : PanelNc13 = CType(P, PanelNC) : SetCheckBox24(CType(CB, CheckBoxNC))
+            Case CheckBox23.Name : CB = CheckBox23 : P = PanelNc12 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Axis(3).Line.Active) : PanelNc12 = CType(P, PanelNC) : SetCheckBox23(CType(CB, CheckBoxNC))
 
             ' The reference label assignment comes after the toggle call, so the label takes
             ' whatever Ref.Active holds once that call returns. The axis option states are then
@@ -88,24 +88,24 @@ Partial Public NotInheritable Class ParetoFrm
             ' Any of the four extra-line boxes rebuilds the extra lines from all four GridLine
             ' entries, not just the one that changed. This keeps the line list consistent with
             ' every current flag.
-            Case CheckBox09.Name : CB = CheckBox09 : P = panelNc17 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.GridLine1(1).Active) : set_PanelNc17(CType(P, PanelNC)) : SetCheckBox09(CType(CB, CheckBoxNC)) : PlotFormFactory.BuildExtraLines(_barChart.NumExtraLines, _barChart.ExtraLines, _barChart.ExtraLineAddEnds, _barChart.GridLine1(0), _barChart.GridLine2(0), _barChart.GridLine1(1), _barChart.GridLine2(1))
-            Case CheckBox07.Name : CB = CheckBox07 : P = PanelNc16 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.GridLine2(1).Active) : set_PanelNc16(CType(P, PanelNC)) : SetCheckBox072(CType(CB, CheckBoxNC)) : PlotFormFactory.BuildExtraLines(_barChart.NumExtraLines, _barChart.ExtraLines, _barChart.ExtraLineAddEnds, _barChart.GridLine1(0), _barChart.GridLine2(0), _barChart.GridLine1(1), _barChart.GridLine2(1))
-            Case CheckBox062.Name : CB = CheckBox062 : P = PanelNc15 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.GridLine1(0).Active) : set_PanelNc15(CType(P, PanelNC)) : SetCheckBox062(CType(CB, CheckBoxNC)) : PlotFormFactory.BuildExtraLines(_barChart.NumExtraLines, _barChart.ExtraLines, _barChart.ExtraLineAddEnds, _barChart.GridLine1(0), _barChart.GridLine2(0), _barChart.GridLine1(1), _barChart.GridLine2(1))
-            Case CheckBox11.Name : CB = CheckBox11 : P = PanelNc18 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.GridLine2(0).Active) : set_PanelNc18(CType(P, PanelNC)) : SetCheckBox11(CType(CB, CheckBoxNC)) : PlotFormFactory.BuildExtraLines(_barChart.NumExtraLines, _barChart.ExtraLines, _barChart.ExtraLineAddEnds, _barChart.GridLine1(0), _barChart.GridLine2(0), _barChart.GridLine1(1), _barChart.GridLine2(1))
+            Case CheckBox09.Name : CB = CheckBox09 : P = panelNc17 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.GridLine1(1).Active) : PanelNc17 = CType(P, PanelNC) : SetCheckBox09(CType(CB, CheckBoxNC)) : PlotFormFactory.BuildExtraLines(_barChart.NumExtraLines, _barChart.ExtraLines, _barChart.ExtraLineAddEnds, _barChart.GridLine1(0), _barChart.GridLine2(0), _barChart.GridLine1(1), _barChart.GridLine2(1))
+            Case CheckBox07.Name : CB = CheckBox07 : P = PanelNc16 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.GridLine2(1).Active) : PanelNc16 = CType(P, PanelNC) : SetCheckBox072(CType(CB, CheckBoxNC)) : PlotFormFactory.BuildExtraLines(_barChart.NumExtraLines, _barChart.ExtraLines, _barChart.ExtraLineAddEnds, _barChart.GridLine1(0), _barChart.GridLine2(0), _barChart.GridLine1(1), _barChart.GridLine2(1))
+            Case CheckBox062.Name : CB = CheckBox062 : P = PanelNc15 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.GridLine1(0).Active) : PanelNc15 = CType(P, PanelNC) : SetCheckBox062(CType(CB, CheckBoxNC)) : PlotFormFactory.BuildExtraLines(_barChart.NumExtraLines, _barChart.ExtraLines, _barChart.ExtraLineAddEnds, _barChart.GridLine1(0), _barChart.GridLine2(0), _barChart.GridLine1(1), _barChart.GridLine2(1))
+            Case CheckBox11.Name : CB = CheckBox11 : P = PanelNc18 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.GridLine2(0).Active) : PanelNc18 = CType(P, PanelNC) : SetCheckBox11(CType(CB, CheckBoxNC)) : PlotFormFactory.BuildExtraLines(_barChart.NumExtraLines, _barChart.ExtraLines, _barChart.ExtraLineAddEnds, _barChart.GridLine1(0), _barChart.GridLine2(0), _barChart.GridLine1(1), _barChart.GridLine2(1))
 
             ' The legend on/off box has no dependent control. Only the flag is recorded.
             Case LegendCheck.Name : CB = LegendCheck : PlotRenderer3.SetFlagFromCheckBox(CB, _barChart.Legend.Active) : SetLegendCheck(CType(CB, CheckBoxNC))
-            Case ParetoCheckBox03.Name : CB = ParetoCheckBox03 : P = ParetoPanel01 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.Label.Active) : set_ParetoPanel01(CType(P, PanelNC)) : set_ParetoCheckBox03(CType(CB, CheckBoxNC))
+            Case ParetoCheckBox03.Name : CB = ParetoCheckBox03 : P = ParetoPanel01 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.Label.Active) : ParetoPanel01 = CType(P, PanelNC) : ParetoCheckBox03 = CType(CB, CheckBoxNC)
 
-            Case ParetoCheckBox02.Name : CB = ParetoCheckBox02 : P = ParetoPanel02 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.Label2.Active) : set_ParetoPanel02(CType(P, PanelNC)) : set_ParetoCheckBox02(CType(CB, CheckBoxNC))
-            Case CheckBoxFirst.Name : CB = CheckBoxFirst : P = SplitButtonFirst : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.ShowFrame) : set_SplitButtonFirst(CType(P, SplitButton)) : set_CheckBoxFirst(CType(CB, CheckBoxNC))
-            Case CheckBoxSecond.Name : CB = CheckBoxSecond : P = PanelEighth : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.ShowFill) : set_PanelEighth(CType(P, PanelNC)) : set_CheckBoxSecond(CType(CB, CheckBoxNC))
+            Case ParetoCheckBox02.Name : CB = ParetoCheckBox02 : P = ParetoPanel02 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.Label2.Active) : ParetoPanel02 = CType(P, PanelNC) : ParetoCheckBox02 = CType(CB, CheckBoxNC)
+            Case CheckBoxFirst.Name : CB = CheckBoxFirst : P = SplitButtonFirst : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.ShowFrame) : SplitButtonFirst = CType(P, SplitButton) : CheckBoxFirst = CType(CB, CheckBoxNC)
+            Case CheckBoxSecond.Name : CB = CheckBoxSecond : P = PanelEighth : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.ShowFill) : PanelEighth = CType(P, PanelNC) : CheckBoxSecond = CType(CB, CheckBoxNC)
 
             ' SelectedIndex is zero-based and GroupOrder is read one-based. For example, with the
             ' third group selected, SelectedIndex 2 reads GroupOrder(3). The index is resolved on
             ' every event, so the flag lands on whichever group is selected now. If the list
             ' reports -1 for no selection, the lookup reads entry 0.
-            Case ParetoCheckBox01.Name : g = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1) : CB = ParetoCheckBox01 : PlotRenderer3.SetFlagFromCheckBox(CB, _barChart.Legend.GLab(g).NewColumn) : set_ParetoCheckBox01(CType(CB, CheckBoxNC))
+            Case ParetoCheckBox01.Name : g = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1) : CB = ParetoCheckBox01 : PlotRenderer3.SetFlagFromCheckBox(CB, _barChart.Legend.GLab(g).NewColumn) : ParetoCheckBox01 = CType(CB, CheckBoxNC)
             ' Value labels are mapped through _intArray4 and series labels through _intArray3,
             ' with the same +1 offset as the group lookup. The three lists each keep their own
             ' mapping and must not be mixed.
@@ -114,20 +114,20 @@ Partial Public NotInheritable Class ParetoFrm
 
             ' Vertical spacing boxes enable a spin box for the selected group, value or series
             ' label. The index is resolved from its list at event time.
-            Case ParetoCheckBox04.Name : m = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1) : CB = ParetoCheckBox04 : P = ParetoSpinBox03 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.GLab(m).ShowVertSpace) : set_ParetoSpinBox03(CType(P, SpinBoxNC)) : set_ParetoCheckBox04(CType(CB, CheckBoxNC))
-            Case ParetoCheckBox05.Name : n = _intArray4(ParetoCheckedList02.SelectedIndex + 1) : CB = ParetoCheckBox05 : P = ParetoSpinBox04 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.VLab(n).ShowVertSpace) : set_ParetoSpinBox04(CType(P, SpinBoxNC)) : set_ParetoCheckBox05(CType(CB, CheckBoxNC))
-            Case ParetoCheckBox06.Name : o = _intArray3(ParetoCheckedList01.SelectedIndex + 1) : CB = ParetoCheckBox06 : P = ParetoSpinBox05 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.SLab(o).ShowVertSpace) : set_ParetoSpinBox05(CType(P, SpinBoxNC)) : set_ParetoCheckBox06(CType(CB, CheckBoxNC))
+            Case ParetoCheckBox04.Name : m = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1) : CB = ParetoCheckBox04 : P = ParetoSpinBox03 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.GLab(m).ShowVertSpace) : ParetoSpinBox03 = CType(P, SpinBoxNC) : ParetoCheckBox04 = CType(CB, CheckBoxNC)
+            Case ParetoCheckBox05.Name : n = _intArray4(ParetoCheckedList02.SelectedIndex + 1) : CB = ParetoCheckBox05 : P = ParetoSpinBox04 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.VLab(n).ShowVertSpace) : ParetoSpinBox04 = CType(P, SpinBoxNC) : ParetoCheckBox05 = CType(CB, CheckBoxNC)
+            Case ParetoCheckBox06.Name : o = _intArray3(ParetoCheckedList01.SelectedIndex + 1) : CB = ParetoCheckBox06 : P = ParetoSpinBox05 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.SLab(o).ShowVertSpace) : ParetoSpinBox05 = CType(P, SpinBoxNC) : ParetoCheckBox06 = CType(CB, CheckBoxNC)
 
             ' The custom title flags apply to the label selected in each list when the box
             ' changes.
-            Case ParetoCheckBox07.Name : r = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1) : CB = ParetoCheckBox07 : P = ParetoPanel04 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.GLab(r).CustomTitle) : set_ParetoPanel04(CType(P, PanelNC)) : set_ParetoCheckBox07(CType(CB, CheckBoxNC))
-            Case ParetoCheckBox08.Name : x = _intArray4(ParetoCheckedList02.SelectedIndex + 1) : CB = ParetoCheckBox08 : P = ParetoPanel05 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.VLab(x).CustomTitle) : set_ParetoPanel05(CType(P, PanelNC)) : set_ParetoCheckBox08(CType(CB, CheckBoxNC))
-            Case ParetoCheckBox09.Name : y = _intArray3(ParetoCheckedList01.SelectedIndex + 1) : CB = ParetoCheckBox09 : P = ParetoPanel06 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.SLab(y).CustomTitle) : set_ParetoPanel06(CType(P, PanelNC)) : set_ParetoCheckBox09(CType(CB, CheckBoxNC))
+            Case ParetoCheckBox07.Name : r = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1) : CB = ParetoCheckBox07 : P = ParetoPanel04 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.GLab(r).CustomTitle) : ParetoPanel04 = CType(P, PanelNC) : ParetoCheckBox07 = CType(CB, CheckBoxNC)
+            Case ParetoCheckBox08.Name : x = _intArray4(ParetoCheckedList02.SelectedIndex + 1) : CB = ParetoCheckBox08 : P = ParetoPanel05 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.VLab(x).CustomTitle) : ParetoPanel05 = CType(P, PanelNC) : ParetoCheckBox08 = CType(CB, CheckBoxNC)
+            Case ParetoCheckBox09.Name : y = _intArray3(ParetoCheckedList01.SelectedIndex + 1) : CB = ParetoCheckBox09 : P = ParetoPanel06 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.SLab(y).CustomTitle) : ParetoPanel06 = CType(P, PanelNC) : ParetoCheckBox09 = CType(CB, CheckBoxNC)
 
             ' The group option drives three dependent controls from one flag. The statement
             ' continues on the next line, where all three controls and the box are written back.
             Case CheckBox7.Name : CB = CheckBox7 : P = GetSelectionComboBox() : PObj = Panel62 : CO = ParetoPanel03 : PlotRenderer3.SetThreeControlsEnabled(CB, P, PObj, CO, _barChart.Legend.ShowGroups)
-                ParetoPanel03 = CType(CO, PanelNC)) : SetPanel63(CType(PObj, PanelNC)) : SetSelectionComboBox(CType(P, ComboBoxNC)) : SetCheckBox7(CType(CB, CheckBoxNC)
+                ParetoPanel03 = CType(CO, PanelNC) : SetPanel63(CType(PObj, PanelNC)) : SetSelectionComboBox(CType(P, ComboBoxNC)) : SetCheckBox7(CType(CB, CheckBoxNC))
 
             ' The group label options for font, label text, layout and size all resolve the same
             ' selected group before toggling.
@@ -151,17 +151,17 @@ Partial Public NotInheritable Class ParetoFrm
 
             ' The Title1 and Title2 entries are toggled per index 0 to 3. Each entry has its own
             ' panel.
-            Case CheckBox012.Name : CB = CheckBox012 : P = panelNc9 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Labs.Title1(2).Active) : set_PanelNc9(CType(P, PanelNC)) : SetCheckBox01(CType(CB, CheckBoxNC))
-            Case CheckBox022.Name : CB = CheckBox022 : P = PanelNc8 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Labs.Title2(2).Active) : set_PanelNc8(CType(P, PanelNC)) : SetCheckBox022(CType(CB, CheckBoxNC))
+            Case CheckBox012.Name : CB = CheckBox012 : P = panelNc9 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Labs.Title1(2).Active) : PanelNc9 = CType(P, PanelNC) : SetCheckBox01(CType(CB, CheckBoxNC))
+            Case CheckBox022.Name : CB = CheckBox022 : P = PanelNc8 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Labs.Title2(2).Active) : PanelNc8 = CType(P, PanelNC) : SetCheckBox022(CType(CB, CheckBoxNC))
 
-            Case CheckBox04.Name : CB = CheckBox04 : P = PanelNc7 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Labs.Title1(3).Active) : set_PanelNc7(CType(P, PanelNC)) : SetCheckBox042(CType(CB, CheckBoxNC))
-            Case CheckBox03.Name : CB = CheckBox03 : P = PanelNc6 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Labs.Title2(3).Active) : set_PanelNc6(CType(P, PanelNC)) : SetCheckBox03(CType(CB, CheckBoxNC))
+            Case CheckBox04.Name : CB = CheckBox04 : P = PanelNc7 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Labs.Title1(3).Active) : PanelNc7 = CType(P, PanelNC) : SetCheckBox042(CType(CB, CheckBoxNC))
+            Case CheckBox03.Name : CB = CheckBox03 : P = PanelNc6 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Labs.Title2(3).Active) : PanelNc6 = CType(P, PanelNC) : SetCheckBox03(CType(CB, CheckBoxNC))
 
-            Case CheckBoxNc1.Name : CB = CheckBoxNc1 : P = PanelNc5 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Labs.Title1(0).Active) : set_PanelNc5(CType(P, PanelNC)) : set_CheckBoxNc1(CType(CB, CheckBoxNC))
-            Case CheckBoxNc2.Name : CB = CheckBoxNc2 : P = PanelNc4 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Labs.Title2(0).Active) : set_PanelNc4(CType(P, PanelNC)) : set_CheckBoxNc2(CType(CB, CheckBoxNC))
+            Case CheckBoxNc1.Name : CB = CheckBoxNc1 : P = PanelNc5 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Labs.Title1(0).Active) : PanelNc5 = CType(P, PanelNC) : CheckBoxNc1 = CType(CB, CheckBoxNC)
+            Case CheckBoxNc2.Name : CB = CheckBoxNc2 : P = PanelNc4 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Labs.Title2(0).Active) : PanelNc4 = CType(P, PanelNC) : CheckBoxNc2 = CType(CB, CheckBoxNC)
 
-            Case CheckBox1.Name : CB = CheckBox1 : P = panelNc11 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Labs.Title1(1).Active) : set_PanelNc11(CType(P, PanelNC)) : SetCheckBox110(CType(CB, CheckBoxNC))
-            Case checkBox2.Name : CB = checkBox2 : P = PanelNc10 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Labs.Title2(1).Active) : set_PanelNc10(CType(P, PanelNC)) : SetCheckBox22(CType(CB, CheckBoxNC))
+            Case CheckBox1.Name : CB = CheckBox1 : P = panelNc11 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Labs.Title1(1).Active) : PanelNc11 = CType(P, PanelNC) : SetCheckBox110(CType(CB, CheckBoxNC))
+            Case checkBox2.Name : CB = checkBox2 : P = PanelNc10 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Labs.Title2(1).Active) : PanelNc10 = CType(P, PanelNC) : SetCheckBox22(CType(CB, CheckBoxNC))
 
             Case CheckBoxNC4.Name : CB = CheckBoxNC4 : P = PanelNc2 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.OtherActive) : SetPanelNC2(CType(P, PanelNC)) : SetCheckBoxNC4(CType(CB, CheckBoxNC))
 

@@ -770,7 +770,7 @@ Partial Class ParetoFrm
     Friend Sub SetCheckBox04(value As RenlevoControls.CheckBoxNC)
         CheckBox04 = value
     End Sub
-    Friend Sub SetButton(value As RenlevoControls.ButtonNC)
+    Friend Sub SetButton(value As RenlevoControls.SplitButton)
         Button = value
     End Sub
     Friend Sub SetCheckBox2(value As RenlevoControls.CheckBoxNC)
