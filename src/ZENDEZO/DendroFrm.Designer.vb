@@ -529,7 +529,7 @@ Partial Class DendroFrm
     Friend WithEvents ListSlot01 As RenlevoControls.ListBoxNC
     Friend WithEvents ListSlot02 As RenlevoControls.ListBoxNC
     Friend WithEvents LevelButton As RenlevoControls.ButtonNC
-    Friend WithEvents BackgroundFrameButton As RenlevoControls.ButtonNC
+    Friend WithEvents BackgroundFrameButton As RenlevoControls.SplitButton
     Friend WithEvents RadioButtonM As RenlevoControls.RadioButtonNC
     Friend WithEvents RadioButtonL As RenlevoControls.RadioButtonNC
     Friend WithEvents RadioButtonK As RenlevoControls.RadioButtonNC
@@ -2102,7 +2102,7 @@ Partial Class DendroFrm
         Me.ListSlot01 = New RenlevoControls.ListBoxNC()
         Me.ListSlot02 = New RenlevoControls.ListBoxNC()
         Me.LevelButton = New RenlevoControls.ButtonNC()
-        Me.BackgroundFrameButton = New RenlevoControls.ButtonNC()
+        Me.BackgroundFrameButton = New RenlevoControls.SplitButton()
         Me.RadioButtonM = New RenlevoControls.RadioButtonNC()
         Me.RadioButtonL = New RenlevoControls.RadioButtonNC()
         Me.RadioButtonK = New RenlevoControls.RadioButtonNC()
