@@ -95,7 +95,7 @@ Partial Class BarChart3DFrm
     Friend WithEvents ComboBox05 As RenlevoControls.ComboBoxNC
     Friend WithEvents ComboBox03 As RenlevoControls.ComboBoxNC
     Friend WithEvents ComboBox1 As RenlevoControls.ComboBoxNC
-    Friend WithEvents DropDownLineShape As Microsoft.VisualBasic.PowerPacks.RectangleShape
+    Friend WithEvents DropDownLineShape As RenlevoControls.ComboBoxNC
     Friend WithEvents Slot02 As RenlevoControls.SplitButton
     Friend WithEvents Slot08 As RenlevoControls.SplitButton
     Friend WithEvents Slot17 As RenlevoControls.SplitButton
@@ -170,13 +170,13 @@ Partial Class BarChart3DFrm
     Friend WithEvents Button42 As RenlevoControls.ButtonNC
     Friend WithEvents Panel23 As RenlevoControls.PanelNC
     Friend WithEvents ComboBox15 As RenlevoControls.ComboBoxNC
-    Friend WithEvents Slot54 As RenlevoControls.SplitButton
-    Friend WithEvents Slot51 As RenlevoControls.SplitButton
-    Friend WithEvents Slot42 As RenlevoControls.SplitButton
+    Friend WithEvents Slot54 As RenlevoControls.ComboBoxNC
+    Friend WithEvents Slot51 As RenlevoControls.ComboBoxNC
+    Friend WithEvents Slot42 As RenlevoControls.ButtonNC
     Friend WithEvents Slot41 As RenlevoControls.SplitButton
-    Friend WithEvents Slot19 As RenlevoControls.SplitButton
-    Friend WithEvents Slot10 As RenlevoControls.SplitButton
-    Friend WithEvents Slot30 As RenlevoControls.SplitButton
+    Friend WithEvents Slot19 As RenlevoControls.SpinBoxNC
+    Friend WithEvents Slot10 As RenlevoControls.SpinBoxNC
+    Friend WithEvents Slot30 As RenlevoControls.SpinBoxNC
     Friend WithEvents Panel102 As RenlevoControls.PanelNC
     Friend WithEvents SpinBox9 As RenlevoControls.SpinBoxNC
     Friend WithEvents LightColorSplitButton As RenlevoControls.SplitButton
@@ -185,8 +185,8 @@ Partial Class BarChart3DFrm
     Friend WithEvents ContentPanel As RenlevoControls.PanelNC
     Friend WithEvents SplitContainer As System.Windows.Forms.SplitContainer
     Friend WithEvents Slot35 As RenlevoControls.SplitButton
-    Friend WithEvents Slot12 As RenlevoControls.SplitButton
-    Friend WithEvents Slot33 As RenlevoControls.SplitButton
+    Friend WithEvents Slot12 As RenlevoControls.PanelLabelTop
+    Friend WithEvents Slot33 As RenlevoControls.PanelLabelTop
     Friend WithEvents ZoomMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Panel03 As RenlevoControls.PanelNC
     Friend WithEvents TabControl As System.Windows.Forms.TabControl
@@ -508,10 +508,10 @@ Partial Class BarChart3DFrm
     Friend Function GetButton2() As RenlevoControls.ButtonNC
         Return Button2
     End Function
-    Friend Function GetSlot54() As RenlevoControls.SplitButton
+    Friend Function GetSlot54() As RenlevoControls.ComboBoxNC
         Return Slot54
     End Function
-    Friend Function GetSlot51() As RenlevoControls.SplitButton
+    Friend Function GetSlot51() As RenlevoControls.ComboBoxNC
         Return Slot51
     End Function
     Friend Function GetSlot39() As RenlevoControls.ButtonNC
@@ -520,19 +520,19 @@ Partial Class BarChart3DFrm
     Friend Sub SetSlot39(value As RenlevoControls.ButtonNC)
         Slot39 = value
     End Sub
-    Friend Function GetSlot42() As RenlevoControls.SplitButton
+    Friend Function GetSlot42() As RenlevoControls.ButtonNC
         Return Slot42
     End Function
-    Friend Function GetSlot19() As RenlevoControls.SplitButton
+    Friend Function GetSlot19() As RenlevoControls.SpinBoxNC
         Return Slot19
     End Function
-    Friend Function GetSlot10() As RenlevoControls.SplitButton
+    Friend Function GetSlot10() As RenlevoControls.SpinBoxNC
         Return Slot10
     End Function
     Friend Function GetSlot31() As RenlevoControls.CheckBoxNC
         Return Slot31
     End Function
-    Friend Function GetSlot30() As RenlevoControls.SplitButton
+    Friend Function GetSlot30() As RenlevoControls.SpinBoxNC
         Return Slot30
     End Function
     Friend Function GetSpinBox9() As RenlevoControls.SpinBoxNC
@@ -1800,7 +1800,7 @@ Partial Class BarChart3DFrm
         Me.ComboBox05 = New RenlevoControls.ComboBoxNC()
         Me.ComboBox03 = New RenlevoControls.ComboBoxNC()
         Me.ComboBox1 = New RenlevoControls.ComboBoxNC()
-        Me.DropDownLineShape = New Microsoft.VisualBasic.PowerPacks.RectangleShape()
+        Me.DropDownLineShape = New RenlevoControls.ComboBoxNC()
         Me.Slot02 = New RenlevoControls.SplitButton()
         Me.Slot08 = New RenlevoControls.SplitButton()
         Me.Slot17 = New RenlevoControls.SplitButton()
@@ -1875,13 +1875,13 @@ Partial Class BarChart3DFrm
         Me.Button42 = New RenlevoControls.ButtonNC()
         Me.Panel23 = New RenlevoControls.PanelNC()
         Me.ComboBox15 = New RenlevoControls.ComboBoxNC()
-        Me.Slot54 = New RenlevoControls.SplitButton()
-        Me.Slot51 = New RenlevoControls.SplitButton()
-        Me.Slot42 = New RenlevoControls.SplitButton()
+        Me.Slot54 = New RenlevoControls.ComboBoxNC()
+        Me.Slot51 = New RenlevoControls.ComboBoxNC()
+        Me.Slot42 = New RenlevoControls.ButtonNC()
         Me.Slot41 = New RenlevoControls.SplitButton()
-        Me.Slot19 = New RenlevoControls.SplitButton()
-        Me.Slot10 = New RenlevoControls.SplitButton()
-        Me.Slot30 = New RenlevoControls.SplitButton()
+        Me.Slot19 = New RenlevoControls.SpinBoxNC()
+        Me.Slot10 = New RenlevoControls.SpinBoxNC()
+        Me.Slot30 = New RenlevoControls.SpinBoxNC()
         Me.Panel102 = New RenlevoControls.PanelNC()
         Me.SpinBox9 = New RenlevoControls.SpinBoxNC()
         Me.LightColorSplitButton = New RenlevoControls.SplitButton()
@@ -1890,8 +1890,8 @@ Partial Class BarChart3DFrm
         Me.ContentPanel = New RenlevoControls.PanelNC()
         Me.SplitContainer = New System.Windows.Forms.SplitContainer()
         Me.Slot35 = New RenlevoControls.SplitButton()
-        Me.Slot12 = New RenlevoControls.SplitButton()
-        Me.Slot33 = New RenlevoControls.SplitButton()
+        Me.Slot12 = New RenlevoControls.PanelLabelTop()
+        Me.Slot33 = New RenlevoControls.PanelLabelTop()
         Me.ZoomMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.Panel03 = New RenlevoControls.PanelNC()
         Me.TabControl = New System.Windows.Forms.TabControl()
