@@ -13,7 +13,7 @@ Partial Public NotInheritable Class ContourPlotFrm
     Friend WithEvents SecondNcPanel As PanelNC
     Friend WithEvents ButtonNc As ButtonNC
     Friend WithEvents SecondButtonNc As ButtonNC
-    Friend WithEvents OrangeButton As ButtonOrange
+    Friend OrangeButton As ButtonOrange
     Friend WithEvents SecondOrangeButton As ButtonOrange
     Friend WithEvents ThirdOrangeButton As ButtonOrange
     Friend WithEvents FourthOrangeButton As ButtonOrange
