@@ -2753,7 +2753,9 @@ Partial Public NotInheritable Class BarChartFrm
         Me.panelNc106.Name = "panelNc106"
         Me.FormBackPanel.Name = "FormBackPanel"
         Me.ChartSplitContainer.Name = "ChartSplitContainer"
+        Me.ChartSplitContainer.Size = New System.Drawing.Size(1200, 900)
         Me.OptionsSplitContainer.Name = "OptionsSplitContainer"
+        Me.OptionsSplitContainer.Size = New System.Drawing.Size(1200, 900)
         Me.TitleBorderPanel.Name = "TitleBorderPanel"
         Me.ContentPanel.Name = "ContentPanel"
         Me.FooterBorderPanel.Name = "FooterBorderPanel"
@@ -2803,7 +2805,9 @@ Partial Public NotInheritable Class BarChartFrm
         Me.LegendCheck.Name = "LegendCheck"
         Me.PanelFormBack1.Name = "PanelFormBack1"
         Me.SplitContainer1.Name = "SplitContainer1"
+        Me.SplitContainer1.Size = New System.Drawing.Size(1200, 900)
         Me.SplitContainer2.Name = "SplitContainer2"
+        Me.SplitContainer2.Size = New System.Drawing.Size(1200, 900)
         Me.PanelBlueBorder1.Name = "PanelBlueBorder1"
         Me.TabButtonsPanel.Name = "TabButtonsPanel"
         Me.PanelBlueBorder2.Name = "PanelBlueBorder2"
@@ -3238,6 +3242,7 @@ Partial Public NotInheritable Class BarChartFrm
         Me.LabelNC33.Name = "LabelNC33"
         Me.Check_InteriorFill.Name = "Check_InteriorFill"
         Me.SplitContainer3.Name = "SplitContainer3"
+        Me.SplitContainer3.Size = New System.Drawing.Size(1200, 900)
         Me.PanelBlueBorder4.Name = "PanelBlueBorder4"
         Me.PanelNC104.Name = "PanelNC104"
         Me.PicBox.Name = "PicBox"
@@ -3856,6 +3861,7 @@ Partial Public NotInheritable Class BarChartFrm
         Me.RoundedPanel.Name = "RoundedPanel"
         Me.OptionsPanel.Name = "OptionsPanel"
         Me.MainSplitter.Name = "MainSplitter"
+        Me.MainSplitter.Size = New System.Drawing.Size(1200, 900)
         Me.ShowLegendCheckBox2.Name = "ShowLegendCheckBox2"
         Me.LogoPictureBox.Name = "LogoPictureBox"
         Me.MainPanel2.Name = "MainPanel2"
@@ -3941,16 +3947,6 @@ Partial Public NotInheritable Class BarChartFrm
         Me.tabControlNc1.Controls.Add(Me.DataTab)
         Me.tabControlNc1.Controls.Add(Me.ChartTab)
         Me.tabControlNc1.Controls.Add(Me.OptionsTab)
-        Me.tabControlNc1.Controls.Add(Me.TabPage_1)
-        Me.tabControlNc1.Controls.Add(Me.TabPage_2)
-        Me.tabControlNc1.Controls.Add(Me.TabPage_7)
-        Me.tabControlNc1.Controls.Add(Me.TabPage_10)
-        Me.tabControlNc1.Controls.Add(Me.TabPage_5)
-        Me.tabControlNc1.Controls.Add(Me.TabPage_3)
-        Me.tabControlNc1.Controls.Add(Me.TabPage_12)
-        Me.tabControlNc1.Controls.Add(Me.TabPage_13)
-        Me.tabControlNc1.Controls.Add(Me.TabPage_14)
-        Me.tabControlNc1.Controls.Add(Me.TabPage_15)
         Me.tabControlNc1.Controls.Add(Me.TabPage4)
         Me.tabControlNc1.Controls.Add(Me.TabPage8)
         Me.tabControlNc1.Controls.Add(Me.TabPage16)
@@ -3959,7 +3955,6 @@ Partial Public NotInheritable Class BarChartFrm
         Me.tabControlNc1.Controls.Add(Me.TabPage1)
         Me.tabControlNc1.Controls.Add(Me.TabPage2)
         Me.tabControlNc1.Controls.Add(Me.TabPage7)
-        Me.tabControlNc1.Controls.Add(Me.TabPage_6)
         Me.tabControlNc1.Controls.Add(Me.tabPage12Host)
         Me.tabControlNc1.Controls.Add(Me.tabPage13Host)
         Me.tabControlNc1.Controls.Add(Me.tabPage14Host)
@@ -4042,6 +4037,61 @@ Partial Public NotInheritable Class BarChartFrm
         Me.ShapeContainer.Shapes.Add(Me.DividerShape)
         Me.ShapeContainer.Shapes.Add(Me.RectangleShape1)
         '
+        'ReportTabs
+        '
+        Me.ReportTabs.Controls.Add(Me.TabPage_1)
+        Me.ReportTabs.Controls.Add(Me.TabPage_2)
+        Me.ReportTabs.Controls.Add(Me.TabPage_7)
+        Me.ReportTabs.Controls.Add(Me.TabPage_10)
+        Me.ReportTabs.Controls.Add(Me.TabPage_5)
+        Me.ReportTabs.Controls.Add(Me.TabPage_3)
+        Me.ReportTabs.Controls.Add(Me.TabPage_12)
+        Me.ReportTabs.Controls.Add(Me.TabPage_13)
+        Me.ReportTabs.Controls.Add(Me.TabPage_14)
+        Me.ReportTabs.Controls.Add(Me.TabPage_15)
+        Me.ReportTabs.Controls.Add(Me.TabPage_6)
+        Me.TabPage_1.Controls.Add(Me.tabPanel2)
+        Me.TabPage_2.Controls.Add(Me.tabPanel4)
+        Me.TabPage_7.Controls.Add(Me.tabPanel7)
+        Me.TabPage_10.Controls.Add(Me.HeadingLabelPanel)
+        Me.TabPage_5.Controls.Add(Me.DataLabelPanel)
+        Me.TabPage_3.Controls.Add(Me.ChartLabelPanel)
+        Me.TabPage_12.Controls.Add(Me.OptionsLabelPanel)
+        Me.TabPage_13.Controls.Add(Me.TabPanel_3)
+        Me.TabPage_14.Controls.Add(Me.TabPanel_6)
+        Me.TabPage_15.Controls.Add(Me.TabPanel_10)
+        Me.TabPage_6.Controls.Add(Me.TabPanel_8)
+        Me.TabPage_1.Controls.Add(Me.TabPanel_4)
+        Me.TabPage_2.Controls.Add(Me.TabPanel_7)
+        Me.TabPage_7.Controls.Add(Me.TabPanel_9)
+        Me.TabPage_10.Controls.Add(Me.TabPanel_5)
+        Me.TabPage_5.Controls.Add(Me.TabPanel_1)
+        Me.TabPage_3.Controls.Add(Me.TabPanel_11)
+        Me.TabPage_12.Controls.Add(Me.TabPanel_2)
+        Me.TabPage_13.Controls.Add(Me.tabPanel9)
+        Me.TabPage_14.Controls.Add(Me.tabPanel5)
+        Me.TabPage_15.Controls.Add(Me.tabPanel1)
+        Me.TabPage_6.Controls.Add(Me.tabPanel11)
+        '
+        'ContentPanel
+        '
+        Me.ContentPanel.Controls.Add(Me.tabButton2)
+        Me.ContentPanel.Controls.Add(Me._tabButton1)
+        Me.ContentPanel.Controls.Add(Me.TabButton_10)
+        Me.ContentPanel.Controls.Add(Me.TabButton_8)
+        Me.ContentPanel.Controls.Add(Me.TabButton_4)
+        Me.ContentPanel.Controls.Add(Me.TabButton_7)
+        Me.ContentPanel.Controls.Add(Me.TabButton_3)
+        Me.ContentPanel.Controls.Add(Me.TabButton_6)
+        Me.ContentPanel.Controls.Add(Me.TabButton_9)
+        Me.ContentPanel.Controls.Add(Me.TabButton_11)
+        Me.ContentPanel.Controls.Add(Me.TabButton_5)
+        Me.ContentPanel.Controls.Add(Me.TabButton_1)
+        Me.ContentPanel.Controls.Add(Me.TabButton_2)
+        Me.ContentPanel.Controls.Add(Me.tabButton9)
+        Me.ContentPanel.Controls.Add(Me.tabButton11)
+        Me.ContentPanel.Controls.Add(Me.tabButton5)
+        '
         'BarChartFrm
         '
         Me.ClientSize = New System.Drawing.Size(1000, 700)
@@ -4085,8 +4135,6 @@ Partial Public NotInheritable Class BarChartFrm
         Me.Controls.Add(Me.btnPaintFirst)
         Me.Controls.Add(Me.btnPaintDown)
         Me.Controls.Add(Me.btnPaintUp)
-        Me.Controls.Add(Me.tabButton2)
-        Me.Controls.Add(Me.tabPanel2)
         Me.Controls.Add(Me.headingUnderline23)
         Me.Controls.Add(Me.panelNc18)
         Me.Controls.Add(Me.panelNc6)
@@ -4120,8 +4168,6 @@ Partial Public NotInheritable Class BarChartFrm
         Me.Controls.Add(Me.panel50)
         Me.Controls.Add(Me.checkRightLine)
         Me.Controls.Add(Me.checkLeftLine)
-        Me.Controls.Add(Me.tabPanel4)
-        Me.Controls.Add(Me.tabPanel7)
         Me.Controls.Add(Me.checkBottomLine)
         Me.Controls.Add(Me.checkTopLine)
         Me.Controls.Add(Me.checkTopLabel)
@@ -4335,7 +4381,6 @@ Partial Public NotInheritable Class BarChartFrm
         Me.Controls.Add(Me._panelBarChart)
         Me.Controls.Add(Me._panelDotPlot)
         Me.Controls.Add(Me._btnDataLabelFormat)
-        Me.Controls.Add(Me._tabButton1)
         Me.Controls.Add(Me._btnLegendEntryOrderDown)
         Me.Controls.Add(Me._btnLegendEntryOrderUp)
         Me.Controls.Add(Me._btnLegendOrderDown)
@@ -4430,10 +4475,6 @@ Partial Public NotInheritable Class BarChartFrm
         Me.Controls.Add(Me.HelpButton)
         Me.Controls.Add(Me.CloseButton)
         Me.Controls.Add(Me.ReportTabs)
-        Me.Controls.Add(Me.HeadingLabelPanel)
-        Me.Controls.Add(Me.DataLabelPanel)
-        Me.Controls.Add(Me.ChartLabelPanel)
-        Me.Controls.Add(Me.OptionsLabelPanel)
         Me.Controls.Add(Me.TopBluePanel)
         Me.Controls.Add(Me.TitleLabel)
         Me.Controls.Add(Me.SubtitleLabel)
@@ -4469,17 +4510,7 @@ Partial Public NotInheritable Class BarChartFrm
         Me.Controls.Add(Me.Panel_Buttons)
         Me.Controls.Add(Me.Btn_Cancel)
         Me.Controls.Add(Me.Btn_OK)
-        Me.Controls.Add(Me.TabButton_10)
-        Me.Controls.Add(Me.TabButton_8)
-        Me.Controls.Add(Me.TabButton_4)
-        Me.Controls.Add(Me.TabButton_7)
-        Me.Controls.Add(Me.TabButton_3)
-        Me.Controls.Add(Me.TabButton_6)
         Me.Controls.Add(Me.TabControl1)
-        Me.Controls.Add(Me.TabPanel_3)
-        Me.Controls.Add(Me.TabPanel_6)
-        Me.Controls.Add(Me.TabPanel_10)
-        Me.Controls.Add(Me.TabPanel_8)
         Me.Controls.Add(Me.PanelBlueTop1)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.Label2)
@@ -4526,8 +4557,6 @@ Partial Public NotInheritable Class BarChartFrm
         Me.Controls.Add(Me.Check_LeftLabel)
         Me.Controls.Add(Me.Check_RightLine)
         Me.Controls.Add(Me.Check_LeftLine)
-        Me.Controls.Add(Me.TabPanel_4)
-        Me.Controls.Add(Me.TabPanel_7)
         Me.Controls.Add(Me.Check_BottomLine)
         Me.Controls.Add(Me.Check_TopLine)
         Me.Controls.Add(Me.Check_TopLabel)
@@ -4574,8 +4603,6 @@ Partial Public NotInheritable Class BarChartFrm
         Me.Controls.Add(Me.Spin_BorderBottom)
         Me.Controls.Add(Me.Spin_BorderRight)
         Me.Controls.Add(Me.Spin_BorderLeft)
-        Me.Controls.Add(Me.TabButton_9)
-        Me.Controls.Add(Me.TabPanel_9)
         Me.Controls.Add(Me.PanelBlueBorder3)
         Me.Controls.Add(Me.LabelNC29)
         Me.Controls.Add(Me.LabelNC31)
@@ -4592,11 +4619,6 @@ Partial Public NotInheritable Class BarChartFrm
         Me.Controls.Add(Me.PanelNC47)
         Me.Controls.Add(Me.PanelNC46)
         Me.Controls.Add(Me.PanelNC61)
-        Me.Controls.Add(Me.TabButton_11)
-        Me.Controls.Add(Me.TabButton_5)
-        Me.Controls.Add(Me.TabPanel_5)
-        Me.Controls.Add(Me.TabPanel_1)
-        Me.Controls.Add(Me.TabPanel_11)
         Me.Controls.Add(Me.PanelNC2)
         Me.Controls.Add(Me.HeadingUnderline5)
         Me.Controls.Add(Me.PanelNC3)
@@ -4937,7 +4959,6 @@ Partial Public NotInheritable Class BarChartFrm
         Me.Controls.Add(Me.Panel_BarChart)
         Me.Controls.Add(Me.Panel_DotPlot)
         Me.Controls.Add(Me.Btn_DataLabelFormat)
-        Me.Controls.Add(Me.TabButton_1)
         Me.Controls.Add(Me.Btn_LegendEntryOrderDown)
         Me.Controls.Add(Me.Btn_LegendEntryOrderUp)
         Me.Controls.Add(Me.Btn_LegendOrderDown)
@@ -5036,8 +5057,6 @@ Partial Public NotInheritable Class BarChartFrm
         Me.Controls.Add(Me.Btn_PaintFirst)
         Me.Controls.Add(Me.Btn_PaintDown)
         Me.Controls.Add(Me.Btn_PaintUp)
-        Me.Controls.Add(Me.TabButton_2)
-        Me.Controls.Add(Me.TabPanel_2)
         Me.Controls.Add(Me.Combo_ExYMin)
         Me.Controls.Add(Me.Combo_ExYMax)
         Me.Controls.Add(Me.Radio_ExampleCustom)
@@ -5109,13 +5128,6 @@ Partial Public NotInheritable Class BarChartFrm
         Me.Controls.Add(Me.spinBorderBottom)
         Me.Controls.Add(Me.spinBorderRight)
         Me.Controls.Add(Me.spinBorderLeft)
-        Me.Controls.Add(Me.tabButton9)
-        Me.Controls.Add(Me.tabPanel9)
-        Me.Controls.Add(Me.tabButton11)
-        Me.Controls.Add(Me.tabButton5)
-        Me.Controls.Add(Me.tabPanel5)
-        Me.Controls.Add(Me.tabPanel1)
-        Me.Controls.Add(Me.tabPanel11)
         Me.Controls.Add(Me._comboYAxisMax)
         Me.Controls.Add(Me._comboYAxisMin)
         Me.Controls.Add(Me._comboXLineMax)
