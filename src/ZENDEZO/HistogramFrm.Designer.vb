@@ -2855,7 +2855,9 @@ Partial Class HistogramFrm
         Me.labelNC6.Name = "labelNC6"
         Me.PanelFormBack1.Name = "PanelFormBack1"
         Me.SplitContainer1.Name = "SplitContainer1"
+        Me.SplitContainer1.Size = New System.Drawing.Size(1200, 900)
         Me.SplitContainer2.Name = "SplitContainer2"
+        Me.SplitContainer2.Size = New System.Drawing.Size(1200, 900)
         Me.PanelBlueBorder1.Name = "PanelBlueBorder1"
         Me.TabButtonsPanel.Name = "TabButtonsPanel"
         Me.TabButton16.Name = "TabButton16"
@@ -3280,6 +3282,7 @@ Partial Class HistogramFrm
         Me.TabPage16b.Name = "TabPage16b"
         Me.TabPanel16.Name = "TabPanel16"
         Me.SplitContainer3.Name = "SplitContainer3"
+        Me.SplitContainer3.Size = New System.Drawing.Size(1200, 900)
         Me.PanelBlueBorder4.Name = "PanelBlueBorder4"
         Me.PanelNC104.Name = "PanelNC104"
         Me.PanelBlueBorder6.Name = "PanelBlueBorder6"
@@ -3424,7 +3427,9 @@ Partial Class HistogramFrm
         Me.panelComments.Name = "panelComments"
         Me.FormBackPanel.Name = "FormBackPanel"
         Me.MainSplitContainer.Name = "MainSplitContainer"
+        Me.MainSplitContainer.Size = New System.Drawing.Size(1200, 900)
         Me.DetailSplitContainer.Name = "DetailSplitContainer"
+        Me.DetailSplitContainer.Size = New System.Drawing.Size(1200, 900)
         Me.BlueBorderPanel1.Name = "BlueBorderPanel1"
         Me.NcPanel1.Name = "NcPanel1"
         Me.OrangeButton1.Name = "OrangeButton1"
@@ -3560,6 +3565,7 @@ Partial Class HistogramFrm
         Me.OnComboSelectionChanged.Name = "OnComboSelectionChanged"
         Me.BinWidthLabel.Name = "BinWidthLabel"
         Me.SplitContainer53.Name = "SplitContainer53"
+        Me.SplitContainer53.Size = New System.Drawing.Size(1200, 900)
         Me.TabControlNc26.Name = "TabControlNc26"
         Me.CheckBox12.Name = "CheckBox12"
         Me.HeadingUnderline24.Name = "HeadingUnderline24"
@@ -4051,31 +4057,7 @@ Partial Class HistogramFrm
         '
         'tabControlNC1
         '
-        Me.tabControlNC1.Controls.Add(Me.tabPage13)
-        Me.tabControlNC1.Controls.Add(Me.tabPage4)
-        Me.tabControlNC1.Controls.Add(Me.tabPage5)
-        Me.tabControlNC1.Controls.Add(Me.tabPage6)
-        Me.tabControlNC1.Controls.Add(Me.tabPage9)
-        Me.tabControlNC1.Controls.Add(Me.tabPage2)
-        Me.tabControlNC1.Controls.Add(Me.TabPage1)
-        Me.tabControlNC1.Controls.Add(Me.TabPage3)
-        Me.tabControlNC1.Controls.Add(Me.TabPage16)
-        Me.tabControlNC1.Controls.Add(Me.TabPage8)
-        Me.tabControlNC1.Controls.Add(Me.TabPage17)
-        Me.tabControlNC1.Controls.Add(Me.TabPage6b)
-        Me.tabControlNC1.Controls.Add(Me.TabPage7)
-        Me.tabControlNC1.Controls.Add(Me.TabPage1b)
-        Me.tabControlNC1.Controls.Add(Me.TabPage2b)
-        Me.tabControlNC1.Controls.Add(Me.TabPage8b)
-        Me.tabControlNC1.Controls.Add(Me.TabPage9b)
-        Me.tabControlNC1.Controls.Add(Me.TabPage10)
-        Me.tabControlNC1.Controls.Add(Me.TabPage11)
-        Me.tabControlNC1.Controls.Add(Me.TabPage12)
-        Me.tabControlNC1.Controls.Add(Me.TabPage15)
-        Me.tabControlNC1.Controls.Add(Me.TabPage14)
-        Me.tabControlNC1.Controls.Add(Me.TabPage16b)
         Me.tabControlNC1.Controls.Add(Me.ActiveTabPage)
-        Me.tabControlNC1.Controls.Add(Me.TabPage25)
         '
         'MenuStrip1
         '
@@ -4119,6 +4101,69 @@ Partial Class HistogramFrm
         '
         Me.ShapeContainer2.Shapes.Add(Me.RectangleShape1)
         '
+        'MainTabControl
+        '
+        Me.MainTabControl.Controls.Add(Me.tabPage13)
+        Me.MainTabControl.Controls.Add(Me.tabPage4)
+        Me.MainTabControl.Controls.Add(Me.tabPage5)
+        Me.MainTabControl.Controls.Add(Me.tabPage6)
+        Me.MainTabControl.Controls.Add(Me.tabPage9)
+        Me.MainTabControl.Controls.Add(Me.tabPage2)
+        Me.MainTabControl.Controls.Add(Me.TabPage1)
+        Me.MainTabControl.Controls.Add(Me.TabPage3)
+        Me.MainTabControl.Controls.Add(Me.TabPage16)
+        Me.MainTabControl.Controls.Add(Me.TabPage8)
+        Me.MainTabControl.Controls.Add(Me.TabPage17)
+        Me.MainTabControl.Controls.Add(Me.TabPage6b)
+        Me.MainTabControl.Controls.Add(Me.TabPage7)
+        Me.MainTabControl.Controls.Add(Me.TabPage1b)
+        Me.MainTabControl.Controls.Add(Me.TabPage2b)
+        Me.MainTabControl.Controls.Add(Me.TabPage8b)
+        Me.MainTabControl.Controls.Add(Me.TabPage9b)
+        Me.MainTabControl.Controls.Add(Me.TabPage10)
+        Me.MainTabControl.Controls.Add(Me.TabPage11)
+        Me.MainTabControl.Controls.Add(Me.TabPage12)
+        Me.MainTabControl.Controls.Add(Me.TabPage15)
+        Me.MainTabControl.Controls.Add(Me.TabPage14)
+        Me.MainTabControl.Controls.Add(Me.TabPage16b)
+        Me.MainTabControl.Controls.Add(Me.TabPage25)
+        Me.tabPage13.Controls.Add(Me.tabPanel13)
+        Me.tabPage4.Controls.Add(Me.tabPanel4)
+        Me.tabPage5.Controls.Add(Me.tabPanel5)
+        Me.tabPage6.Controls.Add(Me.tabPanel2)
+        Me.tabPage9.Controls.Add(Me.TabPanel1)
+        Me.tabPage2.Controls.Add(Me.TabPanel3)
+        Me.TabPage1.Controls.Add(Me.TabPanel6)
+        Me.TabPage3.Controls.Add(Me.TabPanel7)
+        Me.TabPage16.Controls.Add(Me.TabPanel8)
+        Me.TabPage8.Controls.Add(Me.TabPanel9)
+        Me.TabPage17.Controls.Add(Me.TabPanel10)
+        Me.TabPage6b.Controls.Add(Me.TabPanel11)
+        Me.TabPage7.Controls.Add(Me.TabPanel12)
+        Me.TabPage1b.Controls.Add(Me.TabPanel15)
+        Me.TabPage2b.Controls.Add(Me.TabPanel14)
+        Me.TabPage8b.Controls.Add(Me.TabPanel16)
+        Me.TabPage9b.Controls.Add(Me.LabelTopPanel)
+        '
+        'NcPanel1
+        '
+        Me.NcPanel1.Controls.Add(Me.TabButton16)
+        Me.NcPanel1.Controls.Add(Me.TabButton14)
+        Me.NcPanel1.Controls.Add(Me.TabButton15)
+        Me.NcPanel1.Controls.Add(Me.TabButton12)
+        Me.NcPanel1.Controls.Add(Me.TabButton11)
+        Me.NcPanel1.Controls.Add(Me.TabButton10)
+        Me.NcPanel1.Controls.Add(Me.TabButton9)
+        Me.NcPanel1.Controls.Add(Me.TabButton8)
+        Me.NcPanel1.Controls.Add(Me.TabButton7)
+        Me.NcPanel1.Controls.Add(Me.TabButton6)
+        Me.NcPanel1.Controls.Add(Me.TabButton5)
+        Me.NcPanel1.Controls.Add(Me.TabButton1)
+        Me.NcPanel1.Controls.Add(Me.TabButton4)
+        Me.NcPanel1.Controls.Add(Me.TabButton3)
+        Me.NcPanel1.Controls.Add(Me.TabButton13)
+        Me.NcPanel1.Controls.Add(Me.TabButton2)
+        '
         'HistogramFrm
         '
         Me.ClientSize = New System.Drawing.Size(1000, 700)
@@ -4149,7 +4194,6 @@ Partial Class HistogramFrm
         Me.Controls.Add(Me.label104)
         Me.Controls.Add(Me.labelNC31)
         Me.Controls.Add(Me.labelNC30)
-        Me.Controls.Add(Me.tabPanel13)
         Me.Controls.Add(Me.panelNC43)
         Me.Controls.Add(Me.panelNC36)
         Me.Controls.Add(Me.btnRightMinorTick)
@@ -4196,8 +4240,6 @@ Partial Class HistogramFrm
         Me.Controls.Add(Me.checkLine2Hort)
         Me.Controls.Add(Me.panelNC53)
         Me.Controls.Add(Me.btnGridMajorH)
-        Me.Controls.Add(Me.tabPanel4)
-        Me.Controls.Add(Me.tabPanel5)
         Me.Controls.Add(Me.tabControlNC1)
         Me.Controls.Add(Me.panelNC1)
         Me.Controls.Add(Me.panelNC109)
@@ -4302,7 +4344,6 @@ Partial Class HistogramFrm
         Me.Controls.Add(Me.btnTitleBottom1Shift)
         Me.Controls.Add(Me.comboTitleBottom1)
         Me.Controls.Add(Me.btnTitleBottom1Font)
-        Me.Controls.Add(Me.tabPanel2)
         Me.Controls.Add(Me.panelNC16)
         Me.Controls.Add(Me.btnNumberMinorTicksX)
         Me.Controls.Add(Me.headingUnderline13)
@@ -4344,25 +4385,8 @@ Partial Class HistogramFrm
         Me.Controls.Add(Me.SplitContainer2)
         Me.Controls.Add(Me.PanelBlueBorder1)
         Me.Controls.Add(Me.TabButtonsPanel)
-        Me.Controls.Add(Me.TabButton16)
-        Me.Controls.Add(Me.TabButton14)
-        Me.Controls.Add(Me.TabButton15)
-        Me.Controls.Add(Me.TabButton12)
-        Me.Controls.Add(Me.TabButton11)
-        Me.Controls.Add(Me.TabButton10)
-        Me.Controls.Add(Me.TabButton9)
-        Me.Controls.Add(Me.TabButton8)
-        Me.Controls.Add(Me.TabButton7)
-        Me.Controls.Add(Me.TabButton6)
-        Me.Controls.Add(Me.TabButton5)
-        Me.Controls.Add(Me.TabButton1)
-        Me.Controls.Add(Me.TabButton4)
-        Me.Controls.Add(Me.TabButton3)
-        Me.Controls.Add(Me.TabButton13)
-        Me.Controls.Add(Me.TabButton2)
         Me.Controls.Add(Me.PanelBlueBorder2)
         Me.Controls.Add(Me.TabControl1)
-        Me.Controls.Add(Me.TabPanel1)
         Me.Controls.Add(Me.PanelNC74)
         Me.Controls.Add(Me.PanelNC39)
         Me.Controls.Add(Me.BtnTitleRight2Shift)
@@ -4432,7 +4456,6 @@ Partial Class HistogramFrm
         Me.Controls.Add(Me.HeadingUnderline2)
         Me.Controls.Add(Me.LabelNC13)
         Me.Controls.Add(Me.LabelNC15)
-        Me.Controls.Add(Me.TabPanel3)
         Me.Controls.Add(Me.PanelNC23)
         Me.Controls.Add(Me.PanelNC65)
         Me.Controls.Add(Me.BtnLine2Vert)
@@ -4607,12 +4630,10 @@ Partial Class HistogramFrm
         Me.Controls.Add(Me.BtnVLabelShift)
         Me.Controls.Add(Me.BtnVLabelFont)
         Me.Controls.Add(Me.HeadingUnderline60)
-        Me.Controls.Add(Me.TabPanel6)
         Me.Controls.Add(Me.Panel18)
         Me.Controls.Add(Me.HeadingUnderline23)
         Me.Controls.Add(Me.Panel15)
         Me.Controls.Add(Me.HeadingUnderline1)
-        Me.Controls.Add(Me.TabPanel7)
         Me.Controls.Add(Me.TabControlNC2)
         Me.Controls.Add(Me.PanelNC127)
         Me.Controls.Add(Me.BtnDeleteLine)
@@ -4663,8 +4684,6 @@ Partial Class HistogramFrm
         Me.Controls.Add(Me.LabelNC42)
         Me.Controls.Add(Me.LabelNC45)
         Me.Controls.Add(Me.LabelNC56)
-        Me.Controls.Add(Me.TabPanel8)
-        Me.Controls.Add(Me.TabPanel9)
         Me.Controls.Add(Me.Panel21)
         Me.Controls.Add(Me.PanelNC58)
         Me.Controls.Add(Me.BtnDotPlotHort)
@@ -4677,7 +4696,6 @@ Partial Class HistogramFrm
         Me.Controls.Add(Me.ListBoxBorderOrderHort)
         Me.Controls.Add(Me.CheckBoxPlotHort)
         Me.Controls.Add(Me.HeadingUnderline7)
-        Me.Controls.Add(Me.TabPanel10)
         Me.Controls.Add(Me.PanelNC70)
         Me.Controls.Add(Me.PanelNC80)
         Me.Controls.Add(Me.LabelNC33)
@@ -4712,9 +4730,7 @@ Partial Class HistogramFrm
         Me.Controls.Add(Me.Label151)
         Me.Controls.Add(Me.Label160)
         Me.Controls.Add(Me.Label161)
-        Me.Controls.Add(Me.TabPanel11)
         Me.Controls.Add(Me.Panel6)
-        Me.Controls.Add(Me.TabPanel12)
         Me.Controls.Add(Me.PanelNC66)
         Me.Controls.Add(Me.BtnPaintLast)
         Me.Controls.Add(Me.BtnPaintFirst)
@@ -4724,7 +4740,6 @@ Partial Class HistogramFrm
         Me.Controls.Add(Me.BtnPaintUp)
         Me.Controls.Add(Me.ListBoxDrawOrder)
         Me.Controls.Add(Me.Label111)
-        Me.Controls.Add(Me.TabPanel15)
         Me.Controls.Add(Me.PanelNC67)
         Me.Controls.Add(Me.HeadingUnderline10)
         Me.Controls.Add(Me.BtnExNewData)
@@ -4746,8 +4761,6 @@ Partial Class HistogramFrm
         Me.Controls.Add(Me.SpinExNumGroups)
         Me.Controls.Add(Me.HeadingUnderline50)
         Me.Controls.Add(Me.Label169)
-        Me.Controls.Add(Me.TabPanel14)
-        Me.Controls.Add(Me.TabPanel16)
         Me.Controls.Add(Me.SplitContainer3)
         Me.Controls.Add(Me.PanelBlueBorder4)
         Me.Controls.Add(Me.PanelNC104)
@@ -4879,7 +4892,6 @@ Partial Class HistogramFrm
         Me.Controls.Add(Me.OrangeButton16)
         Me.Controls.Add(Me.BlueBorderPanel2)
         Me.Controls.Add(Me.MainTabControl)
-        Me.Controls.Add(Me.LabelTopPanel)
         Me.Controls.Add(Me.NcPanel2)
         Me.Controls.Add(Me.NcPanel3)
         Me.Controls.Add(Me.NcButton1)
