@@ -2938,7 +2938,9 @@ Partial Class ContourPlotFrm
         Me.topLineCheck.Name = "topLineCheck"
         Me.PanelFormBack1.Name = "PanelFormBack1"
         Me.SplitContainer1.Name = "SplitContainer1"
+        Me.SplitContainer1.Size = New System.Drawing.Size(1200, 900)
         Me.SplitContainer2.Name = "SplitContainer2"
+        Me.SplitContainer2.Size = New System.Drawing.Size(1200, 900)
         Me.PanelBlueBorder1.Name = "PanelBlueBorder1"
         Me.TabButtonsPanel.Name = "TabButtonsPanel"
         Me.PanelBlueBorder2.Name = "PanelBlueBorder2"
@@ -3565,6 +3567,7 @@ Partial Class ContourPlotFrm
         Me.Check_InteriorFill.Name = "Check_InteriorFill"
         Me.PanelNC71.Name = "PanelNC71"
         Me.SplitContainer3.Name = "SplitContainer3"
+        Me.SplitContainer3.Size = New System.Drawing.Size(1200, 900)
         Me.PanelBlueBorder4.Name = "PanelBlueBorder4"
         Me.PanelNC104.Name = "PanelNC104"
         Me.PicBox.Name = "PicBox"
@@ -3932,7 +3935,9 @@ Partial Class ContourPlotFrm
         Me.comboExXMin.Name = "comboExXMin"
         Me.FormBackPanel.Name = "FormBackPanel"
         Me.MainSplitter.Name = "MainSplitter"
+        Me.MainSplitter.Size = New System.Drawing.Size(1200, 900)
         Me.SecondarySplitter.Name = "SecondarySplitter"
+        Me.SecondarySplitter.Size = New System.Drawing.Size(1200, 900)
         Me.BlueBorderPanel.Name = "BlueBorderPanel"
         Me.NcPanel.Name = "NcPanel"
         Me.SecondBlueBorderPanel.Name = "SecondBlueBorderPanel"
@@ -4210,6 +4215,7 @@ Partial Class ContourPlotFrm
         Me.CurvedPanel.Name = "CurvedPanel"
         Me.AxisPanel.Name = "AxisPanel"
         Me.MainSplitContainer.Name = "MainSplitContainer"
+        Me.MainSplitContainer.Size = New System.Drawing.Size(1200, 900)
         Me.ContoursCheckBox.Name = "ContoursCheckBox"
         Me.PreviewPictureBox.Name = "PreviewPictureBox"
         Me.ContentPanel.Name = "ContentPanel"
@@ -4272,16 +4278,6 @@ Partial Class ContourPlotFrm
         Me.TabControl1.Controls.Add(Me.TabPage16)
         Me.TabControl1.Controls.Add(Me.tabPage4)
         Me.TabControl1.Controls.Add(Me.tabPage7)
-        Me.TabControl1.Controls.Add(Me.TabPage_3)
-        Me.TabControl1.Controls.Add(Me.TabPage_5)
-        Me.TabControl1.Controls.Add(Me.TabPage_1)
-        Me.TabControl1.Controls.Add(Me.TabPage_10)
-        Me.TabControl1.Controls.Add(Me.TabPage_8)
-        Me.TabControl1.Controls.Add(Me.TabPage_4)
-        Me.TabControl1.Controls.Add(Me.TabPage_7)
-        Me.TabControl1.Controls.Add(Me.TabPage_9)
-        Me.TabControl1.Controls.Add(Me.TabPage_6)
-        Me.TabControl1.Controls.Add(Me.TabPage_11)
         Me.TabControl1.Controls.Add(Me.TabPage8)
         Me.TabControl1.Controls.Add(Me.TabPage17)
         Me.TabControl1.Controls.Add(Me.TabPage18)
@@ -4289,7 +4285,6 @@ Partial Class ContourPlotFrm
         Me.TabControl1.Controls.Add(Me.TabPage2)
         Me.TabControl1.Controls.Add(Me.TabPage3)
         Me.TabControl1.Controls.Add(Me.TabPage5)
-        Me.TabControl1.Controls.Add(Me.TabPage_2)
         Me.TabControl1.Controls.Add(Me.tabPage9)
         Me.TabControl1.Controls.Add(Me.tabPage1Alt)
         Me.TabControl1.Controls.Add(Me.tabPage7Alt)
@@ -4373,6 +4368,57 @@ Partial Class ContourPlotFrm
         '
         Me.ShapeContainer2.Shapes.Add(Me.RectangleShape1)
         '
+        'ContourTabControl
+        '
+        Me.ContourTabControl.Controls.Add(Me.TabPage_3)
+        Me.ContourTabControl.Controls.Add(Me.TabPage_5)
+        Me.ContourTabControl.Controls.Add(Me.TabPage_1)
+        Me.ContourTabControl.Controls.Add(Me.TabPage_10)
+        Me.ContourTabControl.Controls.Add(Me.TabPage_8)
+        Me.ContourTabControl.Controls.Add(Me.TabPage_4)
+        Me.ContourTabControl.Controls.Add(Me.TabPage_7)
+        Me.ContourTabControl.Controls.Add(Me.TabPage_9)
+        Me.ContourTabControl.Controls.Add(Me.TabPage_6)
+        Me.ContourTabControl.Controls.Add(Me.TabPage_11)
+        Me.ContourTabControl.Controls.Add(Me.TabPage_2)
+        Me.TabPage_3.Controls.Add(Me.LabelTopPanel01)
+        Me.TabPage_5.Controls.Add(Me.LabelTopPanel02)
+        Me.TabPage_1.Controls.Add(Me.PanelLabelTop18)
+        Me.TabPage_10.Controls.Add(Me.tabPanel4)
+        Me.TabPage_8.Controls.Add(Me.tabPanel7)
+        Me.TabPage_4.Controls.Add(Me.TabPanel_3)
+        Me.TabPage_7.Controls.Add(Me.TabPanel_5)
+        Me.TabPage_9.Controls.Add(Me.TabPanel_1)
+        Me.TabPage_6.Controls.Add(Me.TabPanel_8)
+        Me.TabPage_11.Controls.Add(Me.TabPanel_10)
+        Me.TabPage_2.Controls.Add(Me.TabPanel_4)
+        Me.TabPage_3.Controls.Add(Me.TabPanel_7)
+        Me.TabPage_5.Controls.Add(Me.TabPanel_9)
+        Me.TabPage_1.Controls.Add(Me.TabPanel_6)
+        Me.TabPage_10.Controls.Add(Me.TabPanel_11)
+        Me.TabPage_8.Controls.Add(Me.TabPanel_2)
+        Me.TabPage_4.Controls.Add(Me.tabPanel9)
+        Me.TabPage_7.Controls.Add(Me.LabelTopPanel)
+        Me.TabPage_9.Controls.Add(Me.SecondLabelTopPanel)
+        Me.TabPage_6.Controls.Add(Me.ThirdLabelTopPanel)
+        Me.TabPage_11.Controls.Add(Me.FourthLabelTopPanel)
+        Me.TabPage_2.Controls.Add(Me.FifthLabelTopPanel)
+        '
+        'NcPanel
+        '
+        Me.NcPanel.Controls.Add(Me.TabButton_10)
+        Me.NcPanel.Controls.Add(Me.TabButton_8)
+        Me.NcPanel.Controls.Add(Me.TabButton_4)
+        Me.NcPanel.Controls.Add(Me.TabButton_1)
+        Me.NcPanel.Controls.Add(Me.TabButton_7)
+        Me.NcPanel.Controls.Add(Me.TabButton_3)
+        Me.NcPanel.Controls.Add(Me.TabButton_5)
+        Me.NcPanel.Controls.Add(Me.TabButton_9)
+        Me.NcPanel.Controls.Add(Me.TabButton_11)
+        Me.NcPanel.Controls.Add(Me.TabButton_6)
+        Me.NcPanel.Controls.Add(Me.TabButton_2)
+        Me.NcPanel.Controls.Add(Me.tabButton9)
+        '
         'ContourPlotFrm
         '
         Me.ClientSize = New System.Drawing.Size(1000, 700)
@@ -4380,8 +4426,6 @@ Partial Class ContourPlotFrm
         Me.Controls.Add(Me.PanelNc02)
         Me.Controls.Add(Me.OrangeButton01)
         Me.Controls.Add(Me.OrangeButton02)
-        Me.Controls.Add(Me.LabelTopPanel01)
-        Me.Controls.Add(Me.LabelTopPanel02)
         Me.Controls.Add(Me.PanelNc03)
         Me.Controls.Add(Me.HeadingUnderline01)
         Me.Controls.Add(Me.PanelNc04)
@@ -4750,7 +4794,6 @@ Partial Class ContourPlotFrm
         Me.Controls.Add(Me.Label14)
         Me.Controls.Add(Me.Button15)
         Me.Controls.Add(Me.ButtonOrange17)
-        Me.Controls.Add(Me.PanelLabelTop18)
         Me.Controls.Add(Me.Panel19)
         Me.Controls.Add(Me.HeadingUnderline20)
         Me.Controls.Add(Me.RadioButton21)
@@ -4827,8 +4870,6 @@ Partial Class ContourPlotFrm
         Me.Controls.Add(Me.leftMinorTickButton)
         Me.Controls.Add(Me.leftRefLabFontButton)
         Me.Controls.Add(Me.bottomRefLabFontButton)
-        Me.Controls.Add(Me.tabPanel4)
-        Me.Controls.Add(Me.tabPanel7)
         Me.Controls.Add(Me.majorTicksRightCheck)
         Me.Controls.Add(Me.majorTicksLeftCheck)
         Me.Controls.Add(Me.minorTicksRightCheck)
@@ -4846,19 +4887,7 @@ Partial Class ContourPlotFrm
         Me.Controls.Add(Me.Panel_Buttons)
         Me.Controls.Add(Me.Btn_Cancel)
         Me.Controls.Add(Me.Btn_OK)
-        Me.Controls.Add(Me.TabButton_10)
-        Me.Controls.Add(Me.TabButton_8)
-        Me.Controls.Add(Me.TabButton_4)
-        Me.Controls.Add(Me.TabButton_1)
-        Me.Controls.Add(Me.TabButton_7)
-        Me.Controls.Add(Me.TabButton_3)
-        Me.Controls.Add(Me.TabButton_5)
         Me.Controls.Add(Me.TabControl1)
-        Me.Controls.Add(Me.TabPanel_3)
-        Me.Controls.Add(Me.TabPanel_5)
-        Me.Controls.Add(Me.TabPanel_1)
-        Me.Controls.Add(Me.TabPanel_8)
-        Me.Controls.Add(Me.TabPanel_10)
         Me.Controls.Add(Me.Panel4)
         Me.Controls.Add(Me.Panel15)
         Me.Controls.Add(Me.PanelBlueTop1)
@@ -4920,8 +4949,6 @@ Partial Class ContourPlotFrm
         Me.Controls.Add(Me.Btn_LeftMinorTick)
         Me.Controls.Add(Me.Btn_LeftRefLabFont)
         Me.Controls.Add(Me.Btn_BottomRefLabFont)
-        Me.Controls.Add(Me.TabPanel_4)
-        Me.Controls.Add(Me.TabPanel_7)
         Me.Controls.Add(Me.Check_MajorTicksRight)
         Me.Controls.Add(Me.Check_MajorTicksLeft)
         Me.Controls.Add(Me.Check_MinorTicksRight)
@@ -5009,8 +5036,6 @@ Partial Class ContourPlotFrm
         Me.Controls.Add(Me.Spin_BorderBottom)
         Me.Controls.Add(Me.Spin_BorderRight)
         Me.Controls.Add(Me.Spin_BorderLeft)
-        Me.Controls.Add(Me.TabButton_9)
-        Me.Controls.Add(Me.TabPanel_9)
         Me.Controls.Add(Me.PanelBlueBorder3)
         Me.Controls.Add(Me.PanelNC40)
         Me.Controls.Add(Me.HeadingUnderline17)
@@ -5034,10 +5059,6 @@ Partial Class ContourPlotFrm
         Me.Controls.Add(Me.PanelNC65)
         Me.Controls.Add(Me.PanelNC64)
         Me.Controls.Add(Me.PanelNC63)
-        Me.Controls.Add(Me.TabButton_11)
-        Me.Controls.Add(Me.TabButton_6)
-        Me.Controls.Add(Me.TabPanel_6)
-        Me.Controls.Add(Me.TabPanel_11)
         Me.Controls.Add(Me.PanelNC2)
         Me.Controls.Add(Me.HeadingUnderline5)
         Me.Controls.Add(Me.PanelNC3)
@@ -5552,8 +5573,6 @@ Partial Class ContourPlotFrm
         Me.Controls.Add(Me.Spin_GradientLegendLabelLeftMargin)
         Me.Controls.Add(Me.LabelNC99)
         Me.Controls.Add(Me.Btn_GradientLegendLabelsFormat)
-        Me.Controls.Add(Me.TabButton_2)
-        Me.Controls.Add(Me.TabPanel_2)
         Me.Controls.Add(Me.PanelNC54)
         Me.Controls.Add(Me.HeadingUnderline31)
         Me.Controls.Add(Me.RB_ZSlicesList)
@@ -5663,8 +5682,6 @@ Partial Class ContourPlotFrm
         Me.Controls.Add(Me.spinBorderBottom)
         Me.Controls.Add(Me.spinBorderRight)
         Me.Controls.Add(Me.spinBorderLeft)
-        Me.Controls.Add(Me.tabButton9)
-        Me.Controls.Add(Me.tabPanel9)
         Me.Controls.Add(Me.panel40Nc)
         Me.Controls.Add(Me.panel10Nc)
         Me.Controls.Add(Me.panel37Nc)
@@ -5792,11 +5809,6 @@ Partial Class ContourPlotFrm
         Me.Controls.Add(Me.SixthOrangeButton)
         Me.Controls.Add(Me.SeventhOrangeButton)
         Me.Controls.Add(Me.ContourTabControl)
-        Me.Controls.Add(Me.LabelTopPanel)
-        Me.Controls.Add(Me.SecondLabelTopPanel)
-        Me.Controls.Add(Me.ThirdLabelTopPanel)
-        Me.Controls.Add(Me.FourthLabelTopPanel)
-        Me.Controls.Add(Me.FifthLabelTopPanel)
         Me.Controls.Add(Me.ThirdNcPanel)
         Me.Controls.Add(Me.FourthNcPanel)
         Me.Controls.Add(Me.BlueTopPanel)
