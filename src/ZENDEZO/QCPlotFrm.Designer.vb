@@ -3065,7 +3065,9 @@ Partial Class QCPlotFrm
         Me.BtnTopRefLabFont.Name = "BtnTopRefLabFont"
         Me.PanelFormBack1.Name = "PanelFormBack1"
         Me.SplitContainer1.Name = "SplitContainer1"
+        Me.SplitContainer1.Size = New System.Drawing.Size(1200, 900)
         Me.SplitContainer2.Name = "SplitContainer2"
+        Me.SplitContainer2.Size = New System.Drawing.Size(1200, 900)
         Me.PanelBlueBorder1.Name = "PanelBlueBorder1"
         Me.TabButtonsPanel.Name = "TabButtonsPanel"
         Me.PanelBlueBorder2.Name = "PanelBlueBorder2"
@@ -3639,6 +3641,7 @@ Partial Class QCPlotFrm
         Me.Check_InteriorFill.Name = "Check_InteriorFill"
         Me.PanelNC71.Name = "PanelNC71"
         Me.SplitContainer3.Name = "SplitContainer3"
+        Me.SplitContainer3.Size = New System.Drawing.Size(1200, 900)
         Me.PanelBlueBorder4.Name = "PanelBlueBorder4"
         Me.PanelNC104.Name = "PanelNC104"
         Me.PicBox.Name = "PicBox"
@@ -3903,7 +3906,9 @@ Partial Class QCPlotFrm
         Me._listBoxTrendLines.Name = "_listBoxTrendLines"
         Me.FormBackPanel.Name = "FormBackPanel"
         Me.OuterSplitContainer.Name = "OuterSplitContainer"
+        Me.OuterSplitContainer.Size = New System.Drawing.Size(1200, 900)
         Me.InnerSplitContainer.Name = "InnerSplitContainer"
+        Me.InnerSplitContainer.Size = New System.Drawing.Size(1200, 900)
         Me.BlueBorderPanel.Name = "BlueBorderPanel"
         Me.NcPanel.Name = "NcPanel"
         Me.SecondBlueBorderPanel.Name = "SecondBlueBorderPanel"
@@ -4365,9 +4370,11 @@ Partial Class QCPlotFrm
         Me.CurvedPanel.Name = "CurvedPanel"
         Me.OptionsPanel.Name = "OptionsPanel"
         Me.MainSplitContainer.Name = "MainSplitContainer"
+        Me.MainSplitContainer.Size = New System.Drawing.Size(1200, 900)
         Me.PanelZoomMain.Name = "PanelZoomMain"
         Me.PanelZoomOuter.Name = "PanelZoomOuter"
         Me.SplitContainerGraphicsMain.Name = "SplitContainerGraphicsMain"
+        Me.SplitContainerGraphicsMain.Size = New System.Drawing.Size(1200, 900)
         Me.ButtonCancel.Name = "ButtonCancel"
         Me.CheckBoxShowAll.Name = "CheckBoxShowAll"
         Me.PictureBoxShow.Name = "PictureBoxShow"
@@ -4554,17 +4561,6 @@ Partial Class QCPlotFrm
         Me.tabControlNc1.Controls.Add(Me._tabPageAlt1)
         Me.tabControlNc1.Controls.Add(Me._tabPageAlt2Two)
         Me.tabControlNc1.Controls.Add(Me._tabPageAlt7Two)
-        Me.tabControlNc1.Controls.Add(Me.TabPage_5)
-        Me.tabControlNc1.Controls.Add(Me.TabPage_7)
-        Me.tabControlNc1.Controls.Add(Me.TabPage_2)
-        Me.tabControlNc1.Controls.Add(Me.TabPage_1)
-        Me.tabControlNc1.Controls.Add(Me.TabPage_12)
-        Me.tabControlNc1.Controls.Add(Me.TabPage_10)
-        Me.tabControlNc1.Controls.Add(Me.TabPage_6)
-        Me.tabControlNc1.Controls.Add(Me.TabPage_9)
-        Me.tabControlNc1.Controls.Add(Me.TabPage_11)
-        Me.tabControlNc1.Controls.Add(Me.TabPage_8)
-        Me.tabControlNc1.Controls.Add(Me.TabPage_13)
         Me.tabControlNc1.Controls.Add(Me.TabPage4)
         Me.tabControlNc1.Controls.Add(Me.TabPage8)
         Me.tabControlNc1.Controls.Add(Me.TabPage9)
@@ -4573,8 +4569,6 @@ Partial Class QCPlotFrm
         Me.tabControlNc1.Controls.Add(Me.TabPage1)
         Me.tabControlNc1.Controls.Add(Me.TabPage2)
         Me.tabControlNc1.Controls.Add(Me.TabPage7)
-        Me.tabControlNc1.Controls.Add(Me.TabPage_3)
-        Me.tabControlNc1.Controls.Add(Me.TabPage_4)
         Me.tabControlNc1.Controls.Add(Me.tabPage6)
         Me.tabControlNc1.Controls.Add(Me.FirstTabPage)
         Me.tabControlNc1.Controls.Add(Me.SecondTabPage)
@@ -4586,6 +4580,67 @@ Partial Class QCPlotFrm
         'shapeContainer2
         '
         Me.shapeContainer2.Shapes.Add(Me.rectangleShape1)
+        '
+        'MainTabControl
+        '
+        Me.MainTabControl.Controls.Add(Me.TabPage_5)
+        Me.MainTabControl.Controls.Add(Me.TabPage_7)
+        Me.MainTabControl.Controls.Add(Me.TabPage_2)
+        Me.MainTabControl.Controls.Add(Me.TabPage_1)
+        Me.MainTabControl.Controls.Add(Me.TabPage_12)
+        Me.MainTabControl.Controls.Add(Me.TabPage_10)
+        Me.MainTabControl.Controls.Add(Me.TabPage_6)
+        Me.MainTabControl.Controls.Add(Me.TabPage_9)
+        Me.MainTabControl.Controls.Add(Me.TabPage_11)
+        Me.MainTabControl.Controls.Add(Me.TabPage_8)
+        Me.MainTabControl.Controls.Add(Me.TabPage_13)
+        Me.MainTabControl.Controls.Add(Me.TabPage_3)
+        Me.MainTabControl.Controls.Add(Me.TabPage_4)
+        Me.TabPage_5.Controls.Add(Me.tabPanel11)
+        Me.TabPage_7.Controls.Add(Me.tabPanel8)
+        Me.TabPage_2.Controls.Add(Me.tabPanel13)
+        Me.TabPage_1.Controls.Add(Me.TopLabelPanel)
+        Me.TabPage_12.Controls.Add(Me.SecondaryLabelPanel)
+        Me.TabPage_10.Controls.Add(Me.TabPanel_5)
+        Me.TabPage_6.Controls.Add(Me.TabPanel_7)
+        Me.TabPage_9.Controls.Add(Me.TabPanel_2)
+        Me.TabPage_11.Controls.Add(Me.TabPanel_1)
+        Me.TabPage_8.Controls.Add(Me.TabPanel_10)
+        Me.TabPage_13.Controls.Add(Me.TabPanel_12)
+        Me.TabPage_3.Controls.Add(Me.TabPanel_6)
+        Me.TabPage_4.Controls.Add(Me.TabPanel_9)
+        Me.TabPage_5.Controls.Add(Me.TabPanel_11)
+        Me.TabPage_7.Controls.Add(Me.TabPanel_8)
+        Me.TabPage_2.Controls.Add(Me.TabPanel_13)
+        Me.TabPage_1.Controls.Add(Me.TabPanel_3)
+        Me.TabPage_12.Controls.Add(Me.TabPanel_4)
+        Me.TabPage_10.Controls.Add(Me.tabPanel6)
+        Me.TabPage_6.Controls.Add(Me.tabPanel9)
+        Me.TabPage_9.Controls.Add(Me.TopLabelPanel2)
+        Me.TabPage_11.Controls.Add(Me.SecondTopLabelPanel)
+        Me.TabPage_8.Controls.Add(Me.ThirdTopLabelPanel)
+        Me.TabPage_13.Controls.Add(Me.FourthTopLabelPanel)
+        Me.TabPage_3.Controls.Add(Me.SeventhTopLabelPanel)
+        Me.TabPage_4.Controls.Add(Me.EighthTopLabelPanel)
+        '
+        'NcPanel
+        '
+        Me.NcPanel.Controls.Add(Me.tabButton11)
+        Me.NcPanel.Controls.Add(Me.tabButton13)
+        Me.NcPanel.Controls.Add(Me.tabButton8)
+        Me.NcPanel.Controls.Add(Me.TabButton_12)
+        Me.NcPanel.Controls.Add(Me.TabButton_10)
+        Me.NcPanel.Controls.Add(Me.TabButton_6)
+        Me.NcPanel.Controls.Add(Me.TabButton_2)
+        Me.NcPanel.Controls.Add(Me.TabButton_1)
+        Me.NcPanel.Controls.Add(Me.TabButton_3)
+        Me.NcPanel.Controls.Add(Me.TabButton_4)
+        Me.NcPanel.Controls.Add(Me.TabButton_9)
+        Me.NcPanel.Controls.Add(Me.TabButton_5)
+        Me.NcPanel.Controls.Add(Me.TabButton_7)
+        Me.NcPanel.Controls.Add(Me.TabButton_11)
+        Me.NcPanel.Controls.Add(Me.TabButton_13)
+        Me.NcPanel.Controls.Add(Me.TabButton_8)
         '
         'QCPlotFrm
         '
@@ -4691,12 +4746,6 @@ Partial Class QCPlotFrm
         Me.Controls.Add(Me.btnTitleLeft1Font)
         Me.Controls.Add(Me.checkTitleLeft1)
         Me.Controls.Add(Me.checkTitleLeft2)
-        Me.Controls.Add(Me.tabButton11)
-        Me.Controls.Add(Me.tabPanel11)
-        Me.Controls.Add(Me.tabButton13)
-        Me.Controls.Add(Me.tabButton8)
-        Me.Controls.Add(Me.tabPanel8)
-        Me.Controls.Add(Me.tabPanel13)
         Me.Controls.Add(Me.panelNc4)
         Me.Controls.Add(Me.headingUnderline2)
         Me.Controls.Add(Me.labelNc13)
@@ -4787,8 +4836,6 @@ Partial Class QCPlotFrm
         Me.Controls.Add(Me.HeaderLine)
         Me.Controls.Add(Me.FooterLine)
         Me.Controls.Add(Me.LegendLine)
-        Me.Controls.Add(Me.TopLabelPanel)
-        Me.Controls.Add(Me.SecondaryLabelPanel)
         Me.Controls.Add(Me.ResetButton)
         Me.Controls.Add(Me.ApplyButton)
         Me.Controls.Add(Me.CancelButton)
@@ -4999,23 +5046,7 @@ Partial Class QCPlotFrm
         Me.Controls.Add(Me.Panel_Buttons)
         Me.Controls.Add(Me.Btn_Cancel)
         Me.Controls.Add(Me.Btn_OK)
-        Me.Controls.Add(Me.TabButton_12)
-        Me.Controls.Add(Me.TabButton_10)
-        Me.Controls.Add(Me.TabButton_6)
-        Me.Controls.Add(Me.TabButton_2)
-        Me.Controls.Add(Me.TabButton_1)
-        Me.Controls.Add(Me.TabButton_3)
-        Me.Controls.Add(Me.TabButton_4)
-        Me.Controls.Add(Me.TabButton_9)
-        Me.Controls.Add(Me.TabButton_5)
-        Me.Controls.Add(Me.TabButton_7)
         Me.Controls.Add(Me.TabControl1)
-        Me.Controls.Add(Me.TabPanel_5)
-        Me.Controls.Add(Me.TabPanel_7)
-        Me.Controls.Add(Me.TabPanel_2)
-        Me.Controls.Add(Me.TabPanel_1)
-        Me.Controls.Add(Me.TabPanel_10)
-        Me.Controls.Add(Me.TabPanel_12)
         Me.Controls.Add(Me.Panel4)
         Me.Controls.Add(Me.PanelBlueTop1)
         Me.Controls.Add(Me.Label1)
@@ -5080,8 +5111,6 @@ Partial Class QCPlotFrm
         Me.Controls.Add(Me.Btn_LeftMinorTick)
         Me.Controls.Add(Me.Btn_LeftRefLabFont)
         Me.Controls.Add(Me.Btn_BottomRefLabFont)
-        Me.Controls.Add(Me.TabPanel_6)
-        Me.Controls.Add(Me.TabPanel_9)
         Me.Controls.Add(Me.Check_MajorTicksRight)
         Me.Controls.Add(Me.Check_MajorTicksLeft)
         Me.Controls.Add(Me.Check_MinorTicksRight)
@@ -5148,8 +5177,6 @@ Partial Class QCPlotFrm
         Me.Controls.Add(Me.Btn_TitleLeft1Font)
         Me.Controls.Add(Me.Check_TitleLeft1)
         Me.Controls.Add(Me.Check_TitleLeft2)
-        Me.Controls.Add(Me.TabButton_11)
-        Me.Controls.Add(Me.TabPanel_11)
         Me.Controls.Add(Me.PanelBlueBorder3)
         Me.Controls.Add(Me.PanelNC40)
         Me.Controls.Add(Me.HeadingUnderline17)
@@ -5175,10 +5202,6 @@ Partial Class QCPlotFrm
         Me.Controls.Add(Me.PanelNC65)
         Me.Controls.Add(Me.PanelNC64)
         Me.Controls.Add(Me.PanelNC63)
-        Me.Controls.Add(Me.TabButton_13)
-        Me.Controls.Add(Me.TabButton_8)
-        Me.Controls.Add(Me.TabPanel_8)
-        Me.Controls.Add(Me.TabPanel_13)
         Me.Controls.Add(Me.PanelNC2)
         Me.Controls.Add(Me.HeadingUnderline5)
         Me.Controls.Add(Me.PanelNC3)
@@ -5547,8 +5570,6 @@ Partial Class QCPlotFrm
         Me.Controls.Add(Me.HeadingLine6)
         Me.Controls.Add(Me.HeadingLine8)
         Me.Controls.Add(Me.HeadingLine9)
-        Me.Controls.Add(Me.TabPanel_3)
-        Me.Controls.Add(Me.TabPanel_4)
         Me.Controls.Add(Me.Btn_LeftRefLabFormat)
         Me.Controls.Add(Me.Btn_RightRefLabFormat)
         Me.Controls.Add(Me.Btn_TopRefLabFormat)
@@ -5707,8 +5728,6 @@ Partial Class QCPlotFrm
         Me.Controls.Add(Me.btnLeftMinorTick)
         Me.Controls.Add(Me.btnLeftRefLabFont)
         Me.Controls.Add(Me.btnBottomRefLabFont)
-        Me.Controls.Add(Me.tabPanel6)
-        Me.Controls.Add(Me.tabPanel9)
         Me.Controls.Add(Me.checkMajorTicksRight)
         Me.Controls.Add(Me.checkMajorTicksLeft)
         Me.Controls.Add(Me.checkMinorTicksRight)
@@ -5792,12 +5811,6 @@ Partial Class QCPlotFrm
         Me.Controls.Add(Me.NinthOrangeButton)
         Me.Controls.Add(Me.TenthOrangeButton)
         Me.Controls.Add(Me.MainTabControl)
-        Me.Controls.Add(Me.TopLabelPanel2)
-        Me.Controls.Add(Me.SecondTopLabelPanel)
-        Me.Controls.Add(Me.ThirdTopLabelPanel)
-        Me.Controls.Add(Me.FourthTopLabelPanel)
-        Me.Controls.Add(Me.SeventhTopLabelPanel)
-        Me.Controls.Add(Me.EighthTopLabelPanel)
         Me.Controls.Add(Me.ThirdNcPanel)
         Me.Controls.Add(Me.BlueTopPanel)
         Me.Controls.Add(Me.NcLabel)
