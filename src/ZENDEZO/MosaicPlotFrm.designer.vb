@@ -2646,7 +2646,9 @@ Partial Class MosaicPlotFrm
         Me.headingUnderline9.Name = "headingUnderline9"
         Me.FormBackPanel.Name = "FormBackPanel"
         Me.MainSplitter.Name = "MainSplitter"
+        Me.MainSplitter.Size = New System.Drawing.Size(1200, 900)
         Me.SecondarySplitter.Name = "SecondarySplitter"
+        Me.SecondarySplitter.Size = New System.Drawing.Size(1200, 900)
         Me.BlueBorderPanel.Name = "BlueBorderPanel"
         Me.NcPanelPrimary.Name = "NcPanelPrimary"
         Me.BlueBorderPanelSecondary.Name = "BlueBorderPanelSecondary"
@@ -2696,7 +2698,9 @@ Partial Class MosaicPlotFrm
         Me.NcCheckBoxSixth.Name = "NcCheckBoxSixth"
         Me.PanelFormBack1.Name = "PanelFormBack1"
         Me.SplitContainer1.Name = "SplitContainer1"
+        Me.SplitContainer1.Size = New System.Drawing.Size(1200, 900)
         Me.SplitContainer2.Name = "SplitContainer2"
+        Me.SplitContainer2.Size = New System.Drawing.Size(1200, 900)
         Me.PanelBlueBorder1.Name = "PanelBlueBorder1"
         Me.TabButtonsPanel.Name = "TabButtonsPanel"
         Me.PanelBlueBorder2.Name = "PanelBlueBorder2"
@@ -3152,6 +3156,7 @@ Partial Class MosaicPlotFrm
         Me.LabelNC33.Name = "LabelNC33"
         Me.Check_InteriorFill.Name = "Check_InteriorFill"
         Me.SplitContainer3.Name = "SplitContainer3"
+        Me.SplitContainer3.Size = New System.Drawing.Size(1200, 900)
         Me.PanelBlueBorder4.Name = "PanelBlueBorder4"
         Me.PanelNC104.Name = "PanelNC104"
         Me.PicBox.Name = "PicBox"
@@ -3834,6 +3839,7 @@ Partial Class MosaicPlotFrm
         Me.TabControl.Name = "TabControl"
         Me.CenterLine.Name = "CenterLine"
         Me.SplitContainer.Name = "SplitContainer"
+        Me.SplitContainer.Size = New System.Drawing.Size(1200, 900)
         Me.SecondButton.Name = "SecondButton"
         Me.SecondCheckBox.Name = "SecondCheckBox"
         Me.SelectCheckBox.Name = "SelectCheckBox"
@@ -3853,16 +3859,6 @@ Partial Class MosaicPlotFrm
         Me.MainTabControl.Controls.Add(Me.TabPageSecondary)
         Me.MainTabControl.Controls.Add(Me.TabPageThird)
         Me.MainTabControl.Controls.Add(Me.TabPageFourth)
-        Me.MainTabControl.Controls.Add(Me.TabPage_1)
-        Me.MainTabControl.Controls.Add(Me.TabPage_2)
-        Me.MainTabControl.Controls.Add(Me.TabPage_7)
-        Me.MainTabControl.Controls.Add(Me.TabPage_10)
-        Me.MainTabControl.Controls.Add(Me.TabPage_5)
-        Me.MainTabControl.Controls.Add(Me.TabPage_3)
-        Me.MainTabControl.Controls.Add(Me.TabPage_12)
-        Me.MainTabControl.Controls.Add(Me.TabPage_13)
-        Me.MainTabControl.Controls.Add(Me.TabPage_14)
-        Me.MainTabControl.Controls.Add(Me.TabPage_15)
         Me.MainTabControl.Controls.Add(Me.TabPage4)
         Me.MainTabControl.Controls.Add(Me.TabPage8)
         Me.MainTabControl.Controls.Add(Me.TabPage16)
@@ -3871,7 +3867,6 @@ Partial Class MosaicPlotFrm
         Me.MainTabControl.Controls.Add(Me.TabPage1)
         Me.MainTabControl.Controls.Add(Me.TabPage2)
         Me.MainTabControl.Controls.Add(Me.TabPage7)
-        Me.MainTabControl.Controls.Add(Me.TabPage_6)
         Me.MainTabControl.Controls.Add(Me.tabPage12)
         Me.MainTabControl.Controls.Add(Me.tabPage13)
         Me.MainTabControl.Controls.Add(Me.tabPage14)
@@ -3953,6 +3948,61 @@ Partial Class MosaicPlotFrm
         '
         Me.ShapeContainer2.Shapes.Add(Me.RectangleShape1)
         '
+        'MainTabControl
+        '
+        Me.MainTabControl.Controls.Add(Me.TabPage_1)
+        Me.MainTabControl.Controls.Add(Me.TabPage_2)
+        Me.MainTabControl.Controls.Add(Me.TabPage_7)
+        Me.MainTabControl.Controls.Add(Me.TabPage_10)
+        Me.MainTabControl.Controls.Add(Me.TabPage_5)
+        Me.MainTabControl.Controls.Add(Me.TabPage_3)
+        Me.MainTabControl.Controls.Add(Me.TabPage_12)
+        Me.MainTabControl.Controls.Add(Me.TabPage_13)
+        Me.MainTabControl.Controls.Add(Me.TabPage_14)
+        Me.MainTabControl.Controls.Add(Me.TabPage_15)
+        Me.MainTabControl.Controls.Add(Me.TabPage_6)
+        Me.TabPage_1.Controls.Add(Me.tabPanel4)
+        Me.TabPage_2.Controls.Add(Me.tabPanel7)
+        Me.TabPage_7.Controls.Add(Me.tabPanel2)
+        Me.TabPage_10.Controls.Add(Me.LabelTopPanelPrimary)
+        Me.TabPage_5.Controls.Add(Me.LabelTopPanelSecondary)
+        Me.TabPage_3.Controls.Add(Me.LabelTopPanelThird)
+        Me.TabPage_12.Controls.Add(Me.LabelTopPanelFourth)
+        Me.TabPage_13.Controls.Add(Me.TabPanel_3)
+        Me.TabPage_14.Controls.Add(Me.TabPanel_6)
+        Me.TabPage_15.Controls.Add(Me.TabPanel_10)
+        Me.TabPage_6.Controls.Add(Me.TabPanel_8)
+        Me.TabPage_1.Controls.Add(Me.TabPanel_4)
+        Me.TabPage_2.Controls.Add(Me.TabPanel_7)
+        Me.TabPage_7.Controls.Add(Me.TabPanel_9)
+        Me.TabPage_10.Controls.Add(Me.TabPanel_5)
+        Me.TabPage_5.Controls.Add(Me.TabPanel_1)
+        Me.TabPage_3.Controls.Add(Me.TabPanel_11)
+        Me.TabPage_12.Controls.Add(Me.TabPanel_2)
+        Me.TabPage_13.Controls.Add(Me.tabPanel9)
+        Me.TabPage_14.Controls.Add(Me.tabPanel5)
+        Me.TabPage_15.Controls.Add(Me.tabPanel1)
+        Me.TabPage_6.Controls.Add(Me.tabPanel11)
+        '
+        'NcPanelPrimary
+        '
+        Me.NcPanelPrimary.Controls.Add(Me.tabButton1)
+        Me.NcPanelPrimary.Controls.Add(Me.tabButton2)
+        Me.NcPanelPrimary.Controls.Add(Me.TabButton_10)
+        Me.NcPanelPrimary.Controls.Add(Me.TabButton_8)
+        Me.NcPanelPrimary.Controls.Add(Me.TabButton_4)
+        Me.NcPanelPrimary.Controls.Add(Me.TabButton_7)
+        Me.NcPanelPrimary.Controls.Add(Me.TabButton_3)
+        Me.NcPanelPrimary.Controls.Add(Me.TabButton_6)
+        Me.NcPanelPrimary.Controls.Add(Me.TabButton_9)
+        Me.NcPanelPrimary.Controls.Add(Me.TabButton_11)
+        Me.NcPanelPrimary.Controls.Add(Me.TabButton_5)
+        Me.NcPanelPrimary.Controls.Add(Me.TabButton_1)
+        Me.NcPanelPrimary.Controls.Add(Me.TabButton_2)
+        Me.NcPanelPrimary.Controls.Add(Me.tabButton9)
+        Me.NcPanelPrimary.Controls.Add(Me.tabButton11)
+        Me.NcPanelPrimary.Controls.Add(Me.tabButton5)
+        '
         'MosaicPlotFrm
         '
         Me.ClientSize = New System.Drawing.Size(1000, 700)
@@ -3978,8 +4028,6 @@ Partial Class MosaicPlotFrm
         Me.Controls.Add(Me.panel50)
         Me.Controls.Add(Me.checkRightLine)
         Me.Controls.Add(Me.checkLeftLine)
-        Me.Controls.Add(Me.tabPanel4)
-        Me.Controls.Add(Me.tabPanel7)
         Me.Controls.Add(Me.checkBottomLine)
         Me.Controls.Add(Me.checkTopLine)
         Me.Controls.Add(Me.checkTopLabel)
@@ -4206,7 +4254,6 @@ Partial Class MosaicPlotFrm
         Me.Controls.Add(Me.panelBarChart)
         Me.Controls.Add(Me.panelDotPlot)
         Me.Controls.Add(Me.btnDataLabelFormat)
-        Me.Controls.Add(Me.tabButton1)
         Me.Controls.Add(Me.btnLegendEntryOrderDown)
         Me.Controls.Add(Me.btnLegendEntryOrderUp)
         Me.Controls.Add(Me.btnLegendOrderDown)
@@ -4288,8 +4335,6 @@ Partial Class MosaicPlotFrm
         Me.Controls.Add(Me.btnPaintFirst)
         Me.Controls.Add(Me.btnPaintDown)
         Me.Controls.Add(Me.btnPaintUp)
-        Me.Controls.Add(Me.tabButton2)
-        Me.Controls.Add(Me.tabPanel2)
         Me.Controls.Add(Me.headingUnderline23)
         Me.Controls.Add(Me.panelNc18)
         Me.Controls.Add(Me.panelNc6)
@@ -4317,10 +4362,6 @@ Partial Class MosaicPlotFrm
         Me.Controls.Add(Me.OrangeButtonFifth)
         Me.Controls.Add(Me.OrangeButtonSixth)
         Me.Controls.Add(Me.MainTabControl)
-        Me.Controls.Add(Me.LabelTopPanelPrimary)
-        Me.Controls.Add(Me.LabelTopPanelSecondary)
-        Me.Controls.Add(Me.LabelTopPanelThird)
-        Me.Controls.Add(Me.LabelTopPanelFourth)
         Me.Controls.Add(Me.BlueTopPanel)
         Me.Controls.Add(Me.NcLabelPrimary)
         Me.Controls.Add(Me.NcLabelSecondary)
@@ -4356,17 +4397,7 @@ Partial Class MosaicPlotFrm
         Me.Controls.Add(Me.Panel_Buttons)
         Me.Controls.Add(Me.Btn_Cancel)
         Me.Controls.Add(Me.Btn_OK)
-        Me.Controls.Add(Me.TabButton_10)
-        Me.Controls.Add(Me.TabButton_8)
-        Me.Controls.Add(Me.TabButton_4)
-        Me.Controls.Add(Me.TabButton_7)
-        Me.Controls.Add(Me.TabButton_3)
-        Me.Controls.Add(Me.TabButton_6)
         Me.Controls.Add(Me.TabControl1)
-        Me.Controls.Add(Me.TabPanel_3)
-        Me.Controls.Add(Me.TabPanel_6)
-        Me.Controls.Add(Me.TabPanel_10)
-        Me.Controls.Add(Me.TabPanel_8)
         Me.Controls.Add(Me.PanelBlueTop1)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.Label2)
@@ -4413,8 +4444,6 @@ Partial Class MosaicPlotFrm
         Me.Controls.Add(Me.Check_LeftLabel)
         Me.Controls.Add(Me.Check_RightLine)
         Me.Controls.Add(Me.Check_LeftLine)
-        Me.Controls.Add(Me.TabPanel_4)
-        Me.Controls.Add(Me.TabPanel_7)
         Me.Controls.Add(Me.Check_BottomLine)
         Me.Controls.Add(Me.Check_TopLine)
         Me.Controls.Add(Me.Check_TopLabel)
@@ -4461,8 +4490,6 @@ Partial Class MosaicPlotFrm
         Me.Controls.Add(Me.Spin_BorderBottom)
         Me.Controls.Add(Me.Spin_BorderRight)
         Me.Controls.Add(Me.Spin_BorderLeft)
-        Me.Controls.Add(Me.TabButton_9)
-        Me.Controls.Add(Me.TabPanel_9)
         Me.Controls.Add(Me.PanelBlueBorder3)
         Me.Controls.Add(Me.LabelNC29)
         Me.Controls.Add(Me.LabelNC31)
@@ -4479,11 +4506,6 @@ Partial Class MosaicPlotFrm
         Me.Controls.Add(Me.PanelNC47)
         Me.Controls.Add(Me.PanelNC46)
         Me.Controls.Add(Me.PanelNC61)
-        Me.Controls.Add(Me.TabButton_11)
-        Me.Controls.Add(Me.TabButton_5)
-        Me.Controls.Add(Me.TabPanel_5)
-        Me.Controls.Add(Me.TabPanel_1)
-        Me.Controls.Add(Me.TabPanel_11)
         Me.Controls.Add(Me.PanelNC2)
         Me.Controls.Add(Me.HeadingUnderline5)
         Me.Controls.Add(Me.PanelNC3)
@@ -4836,7 +4858,6 @@ Partial Class MosaicPlotFrm
         Me.Controls.Add(Me.Panel_BarChart)
         Me.Controls.Add(Me.Panel_DotPlot)
         Me.Controls.Add(Me.Btn_DataLabelFormat)
-        Me.Controls.Add(Me.TabButton_1)
         Me.Controls.Add(Me.Btn_LegendEntryOrderDown)
         Me.Controls.Add(Me.Btn_LegendEntryOrderUp)
         Me.Controls.Add(Me.Btn_LegendOrderDown)
@@ -4943,8 +4964,6 @@ Partial Class MosaicPlotFrm
         Me.Controls.Add(Me.Btn_PaintFirst)
         Me.Controls.Add(Me.Btn_PaintDown)
         Me.Controls.Add(Me.Btn_PaintUp)
-        Me.Controls.Add(Me.TabButton_2)
-        Me.Controls.Add(Me.TabPanel_2)
         Me.Controls.Add(Me.Combo_ExYMin)
         Me.Controls.Add(Me.Combo_ExYMax)
         Me.Controls.Add(Me.Radio_ExampleCustom)
@@ -5024,13 +5043,6 @@ Partial Class MosaicPlotFrm
         Me.Controls.Add(Me.spinBorderBottom)
         Me.Controls.Add(Me.spinBorderRight)
         Me.Controls.Add(Me.spinBorderLeft)
-        Me.Controls.Add(Me.tabButton9)
-        Me.Controls.Add(Me.tabPanel9)
-        Me.Controls.Add(Me.tabButton11)
-        Me.Controls.Add(Me.tabButton5)
-        Me.Controls.Add(Me.tabPanel5)
-        Me.Controls.Add(Me.tabPanel1)
-        Me.Controls.Add(Me.tabPanel11)
         Me.Controls.Add(Me.spinIntTransparency)
         Me.Controls.Add(Me.checkLegendFrame)
         Me.Controls.Add(Me.btnLegendFrame)
