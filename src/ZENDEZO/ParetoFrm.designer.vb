@@ -2570,6 +2570,7 @@ Partial Class ParetoFrm
         Me.checkInteriorFill.Name = "checkInteriorFill"
         Me.panelNc71.Name = "panelNc71"
         Me.splitContainer3.Name = "splitContainer3"
+        Me.splitContainer3.Size = New System.Drawing.Size(1200, 900)
         Me.panelBlueBorder4.Name = "panelBlueBorder4"
         Me.panelNc104.Name = "panelNc104"
         Me.picBox.Name = "picBox"
@@ -2620,7 +2621,9 @@ Partial Class ParetoFrm
         Me.headingLine15.Name = "headingLine15"
         Me.panelFormBack1.Name = "panelFormBack1"
         Me.splitContainer1.Name = "splitContainer1"
+        Me.splitContainer1.Size = New System.Drawing.Size(1200, 900)
         Me.splitContainer2.Name = "splitContainer2"
+        Me.splitContainer2.Size = New System.Drawing.Size(1200, 900)
         Me.panelBlueBorder1.Name = "panelBlueBorder1"
         Me.tabButtonsPanel.Name = "tabButtonsPanel"
         Me.panelBlueBorder2.Name = "panelBlueBorder2"
@@ -3479,6 +3482,7 @@ Partial Class ParetoFrm
         Me.dropDownLegendDispSymRefSym.Name = "dropDownLegendDispSymRefSym"
         Me.dropDownLegendUseSizeRefSym.Name = "dropDownLegendUseSizeRefSym"
         Me.MainSplit.Name = "MainSplit"
+        Me.MainSplit.Size = New System.Drawing.Size(1200, 900)
         Me.RadioButtonNC1.Name = "RadioButtonNC1"
         Me.RadioButtonNC2.Name = "RadioButtonNC2"
         Me.Button23.Name = "Button23"
@@ -3710,7 +3714,9 @@ Partial Class ParetoFrm
         Me.ContentPanel2.Name = "ContentPanel2"
         Me.HelpMenuItem.Name = "HelpMenuItem"
         Me.MainSplitter.Name = "MainSplitter"
+        Me.MainSplitter.Size = New System.Drawing.Size(1200, 900)
         Me.DetailSplitter.Name = "DetailSplitter"
+        Me.DetailSplitter.Size = New System.Drawing.Size(1200, 900)
         Me.Button043.Name = "Button043"
         Me.ListBox01.Name = "ListBox01"
         Me.ListBox02.Name = "ListBox02"
@@ -3754,19 +3760,8 @@ Partial Class ParetoFrm
         Me.TabControl.Controls.Add(Me.tabPage5)
         Me.TabControl.Controls.Add(Me.tabPage9)
         Me.TabControl.Controls.Add(Me.tabPage7)
-        Me.TabControl.Controls.Add(Me.TabPage_2)
-        Me.TabControl.Controls.Add(Me.TabPage_5)
-        Me.TabControl.Controls.Add(Me.TabPage_9)
-        Me.TabControl.Controls.Add(Me.TabPage_7)
-        Me.TabControl.Controls.Add(Me.TabPage_3)
-        Me.TabControl.Controls.Add(Me.TabPage_6)
-        Me.TabControl.Controls.Add(Me.TabPage_8)
-        Me.TabControl.Controls.Add(Me.TabPage_4)
-        Me.TabControl.Controls.Add(Me.TabPage_1)
-        Me.TabControl.Controls.Add(Me.TabPage_10)
         Me.TabControl.Controls.Add(Me.TabPage8)
         Me.TabControl.Controls.Add(Me.TabPage16)
-        Me.TabControl.Controls.Add(Me.TabPage_11)
         Me.TabControl.Controls.Add(Me.tabPage11)
         Me.TabControl.Controls.Add(Me.tabPage6)
         '
@@ -3842,6 +3837,63 @@ Partial Class ParetoFrm
         'shapeContainer2
         '
         Me.shapeContainer2.Shapes.Add(Me.RectangleShape1)
+        '
+        'MainTabControl
+        '
+        Me.MainTabControl.Controls.Add(Me.TabPage_2)
+        Me.MainTabControl.Controls.Add(Me.TabPage_5)
+        Me.MainTabControl.Controls.Add(Me.TabPage_9)
+        Me.MainTabControl.Controls.Add(Me.TabPage_7)
+        Me.MainTabControl.Controls.Add(Me.TabPage_3)
+        Me.MainTabControl.Controls.Add(Me.TabPage_6)
+        Me.MainTabControl.Controls.Add(Me.TabPage_8)
+        Me.MainTabControl.Controls.Add(Me.TabPage_4)
+        Me.MainTabControl.Controls.Add(Me.TabPage_1)
+        Me.MainTabControl.Controls.Add(Me.TabPage_10)
+        Me.MainTabControl.Controls.Add(Me.TabPage_11)
+        Me.TabPage_2.Controls.Add(Me.PanelLabelTop1)
+        Me.TabPage_5.Controls.Add(Me.PanelLabelTop2)
+        Me.TabPage_9.Controls.Add(Me.PanelLabelTop3)
+        Me.TabPage_7.Controls.Add(Me.PanelLabelTop4)
+        Me.TabPage_3.Controls.Add(Me.tabPanel2)
+        Me.TabPage_6.Controls.Add(Me.tabPanel5)
+        Me.TabPage_8.Controls.Add(Me.tabPanel9)
+        Me.TabPage_4.Controls.Add(Me.tabPanel7)
+        Me.TabPage_1.Controls.Add(Me.TabPanel_2)
+        Me.TabPage_10.Controls.Add(Me.TabPanel_5)
+        Me.TabPage_11.Controls.Add(Me.TabPanel_9)
+        Me.TabPage_2.Controls.Add(Me.TabPanel_7)
+        Me.TabPage_5.Controls.Add(Me.TabPanel_3)
+        Me.TabPage_9.Controls.Add(Me.TabPanel_6)
+        Me.TabPage_7.Controls.Add(Me.TabPanel_8)
+        Me.TabPage_3.Controls.Add(Me.TabPanel_4)
+        Me.TabPage_6.Controls.Add(Me.TabPanel_1)
+        Me.TabPage_8.Controls.Add(Me.TabPanel_10)
+        Me.TabPage_4.Controls.Add(Me.TabPanel_11)
+        Me.TabPage_1.Controls.Add(Me.tabPanel11)
+        Me.TabPage_10.Controls.Add(Me.tabPanel3)
+        Me.TabPage_11.Controls.Add(Me.tabPanel6)
+        '
+        'FooterPanel
+        '
+        Me.FooterPanel.Controls.Add(Me.TabButton11)
+        Me.FooterPanel.Controls.Add(Me.tabButton9)
+        Me.FooterPanel.Controls.Add(Me.tabButton7)
+        Me.FooterPanel.Controls.Add(Me.tabButton3)
+        Me.FooterPanel.Controls.Add(Me.tabButton6)
+        Me.FooterPanel.Controls.Add(Me.tabButton2)
+        Me.FooterPanel.Controls.Add(Me.tabButton5)
+        Me.FooterPanel.Controls.Add(Me.TabButton_9)
+        Me.FooterPanel.Controls.Add(Me.TabButton_7)
+        Me.FooterPanel.Controls.Add(Me.TabButton_3)
+        Me.FooterPanel.Controls.Add(Me.TabButton_6)
+        Me.FooterPanel.Controls.Add(Me.TabButton_2)
+        Me.FooterPanel.Controls.Add(Me.TabButton_5)
+        Me.FooterPanel.Controls.Add(Me.TabButton_8)
+        Me.FooterPanel.Controls.Add(Me.TabButton_10)
+        Me.FooterPanel.Controls.Add(Me.TabButton_1)
+        Me.FooterPanel.Controls.Add(Me.TabButton_4)
+        Me.FooterPanel.Controls.Add(Me.TabButton_11)
         '
         'ParetoFrm
         '
@@ -3934,7 +3986,6 @@ Partial Class ParetoFrm
         Me.Controls.Add(Me.SpinBoxNc3)
         Me.Controls.Add(Me.SpinBoxNc4)
         Me.Controls.Add(Me.ButtonOrange1)
-        Me.Controls.Add(Me.PanelLabelTop1)
         Me.Controls.Add(Me.PanelNc2)
         Me.Controls.Add(Me.HeadingUnderline2)
         Me.Controls.Add(Me.LabelNc5)
@@ -3958,9 +4009,6 @@ Partial Class ParetoFrm
         Me.Controls.Add(Me.ButtonOrange2)
         Me.Controls.Add(Me.ButtonOrange3)
         Me.Controls.Add(Me.ButtonOrange4)
-        Me.Controls.Add(Me.PanelLabelTop2)
-        Me.Controls.Add(Me.PanelLabelTop3)
-        Me.Controls.Add(Me.PanelLabelTop4)
         Me.Controls.Add(Me.HeadingUnderline4)
         Me.Controls.Add(Me.PanelNc20)
         Me.Controls.Add(Me.HeadingUnderline5)
@@ -4012,7 +4060,6 @@ Partial Class ParetoFrm
         Me.Controls.Add(Me.RadioButton20)
         Me.Controls.Add(Me.RadioButton21)
         Me.Controls.Add(Me.RadioOrientVert)
-        Me.Controls.Add(Me.TabButton11)
         Me.Controls.Add(Me.CheckCancelInteractive)
         Me.Controls.Add(Me.panel2)
         Me.Controls.Add(Me.headingUnderline38)
@@ -4156,17 +4203,7 @@ Partial Class ParetoFrm
         Me.Controls.Add(Me.panelButtons)
         Me.Controls.Add(Me.btnCancel)
         Me.Controls.Add(Me.btnOk)
-        Me.Controls.Add(Me.tabButton9)
-        Me.Controls.Add(Me.tabButton7)
-        Me.Controls.Add(Me.tabButton3)
-        Me.Controls.Add(Me.tabButton6)
-        Me.Controls.Add(Me.tabButton2)
-        Me.Controls.Add(Me.tabButton5)
         Me.Controls.Add(Me.tabControl1)
-        Me.Controls.Add(Me.tabPanel2)
-        Me.Controls.Add(Me.tabPanel5)
-        Me.Controls.Add(Me.tabPanel9)
-        Me.Controls.Add(Me.tabPanel7)
         Me.Controls.Add(Me.panel4)
         Me.Controls.Add(Me.panelBlueTop1)
         Me.Controls.Add(Me.label1)
@@ -4196,16 +4233,6 @@ Partial Class ParetoFrm
         Me.Controls.Add(Me.Panel_Buttons)
         Me.Controls.Add(Me.Btn_Cancel)
         Me.Controls.Add(Me.Btn_OK)
-        Me.Controls.Add(Me.TabButton_9)
-        Me.Controls.Add(Me.TabButton_7)
-        Me.Controls.Add(Me.TabButton_3)
-        Me.Controls.Add(Me.TabButton_6)
-        Me.Controls.Add(Me.TabButton_2)
-        Me.Controls.Add(Me.TabButton_5)
-        Me.Controls.Add(Me.TabPanel_2)
-        Me.Controls.Add(Me.TabPanel_5)
-        Me.Controls.Add(Me.TabPanel_9)
-        Me.Controls.Add(Me.TabPanel_7)
         Me.Controls.Add(Me.Combo_Legend)
         Me.Controls.Add(Me.Btn_LegendFont)
         Me.Controls.Add(Me.Btn_TitleTop1Font)
@@ -4245,8 +4272,6 @@ Partial Class ParetoFrm
         Me.Controls.Add(Me.Btn_LeftMinorTick)
         Me.Controls.Add(Me.Btn_LeftRefLabFont)
         Me.Controls.Add(Me.Btn_BottomRefLabFont)
-        Me.Controls.Add(Me.TabPanel_3)
-        Me.Controls.Add(Me.TabPanel_6)
         Me.Controls.Add(Me.Check_MajorTicksRight)
         Me.Controls.Add(Me.Check_MajorTicksLeft)
         Me.Controls.Add(Me.Check_MinorTicksRight)
@@ -4319,8 +4344,6 @@ Partial Class ParetoFrm
         Me.Controls.Add(Me.Spin_BorderBottom)
         Me.Controls.Add(Me.Spin_BorderRight)
         Me.Controls.Add(Me.Spin_BorderLeft)
-        Me.Controls.Add(Me.TabButton_8)
-        Me.Controls.Add(Me.TabPanel_8)
         Me.Controls.Add(Me.PanelBlueBorder3)
         Me.Controls.Add(Me.PanelNC40)
         Me.Controls.Add(Me.HeadingUnderline17)
@@ -4341,12 +4364,6 @@ Partial Class ParetoFrm
         Me.Controls.Add(Me.PanelNC65)
         Me.Controls.Add(Me.PanelNC64)
         Me.Controls.Add(Me.PanelNC63)
-        Me.Controls.Add(Me.TabButton_10)
-        Me.Controls.Add(Me.TabButton_1)
-        Me.Controls.Add(Me.TabButton_4)
-        Me.Controls.Add(Me.TabPanel_4)
-        Me.Controls.Add(Me.TabPanel_1)
-        Me.Controls.Add(Me.TabPanel_10)
         Me.Controls.Add(Me.HeadingUnderline15)
         Me.Controls.Add(Me.PanelNC23)
         Me.Controls.Add(Me.HeadingUnderline19)
@@ -4711,7 +4728,6 @@ Partial Class ParetoFrm
         Me.Controls.Add(Me.Btn_PaintFirst)
         Me.Controls.Add(Me.Btn_PaintDown)
         Me.Controls.Add(Me.Btn_PaintUp)
-        Me.Controls.Add(Me.TabPanel_11)
         Me.Controls.Add(Me.PanelNC33)
         Me.Controls.Add(Me.LabelNC68)
         Me.Controls.Add(Me.HeadingUnderline50)
@@ -4721,7 +4737,6 @@ Partial Class ParetoFrm
         Me.Controls.Add(Me.HeadingUnderline47)
         Me.Controls.Add(Me.Radio_OrientHort)
         Me.Controls.Add(Me.Radio_OrientVert)
-        Me.Controls.Add(Me.TabButton_11)
         Me.Controls.Add(Me.ButtonNC1)
         Me.Controls.Add(Me.Check_CancelInteractive)
         Me.Controls.Add(Me.PanelMain)
@@ -4860,7 +4875,6 @@ Partial Class ParetoFrm
         Me.Controls.Add(Me.btnPaintFirst)
         Me.Controls.Add(Me.btnPaintDown)
         Me.Controls.Add(Me.btnPaintUp)
-        Me.Controls.Add(Me.tabPanel11)
         Me.Controls.Add(Me.spinGapGroup)
         Me.Controls.Add(Me.radioOrientHort)
         Me.Controls.Add(Me.checkTitleTop1)
@@ -4897,8 +4911,6 @@ Partial Class ParetoFrm
         Me.Controls.Add(Me.btnLeftMinorTick)
         Me.Controls.Add(Me.btnLeftRefLabFont)
         Me.Controls.Add(Me.btnBottomRefLabFont)
-        Me.Controls.Add(Me.tabPanel3)
-        Me.Controls.Add(Me.tabPanel6)
         Me.Controls.Add(Me.checkMajorTicksRight)
         Me.Controls.Add(Me.checkMajorTicksLeft)
         Me.Controls.Add(Me.checkMinorTicksRight)
