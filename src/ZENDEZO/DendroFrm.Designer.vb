@@ -2407,7 +2407,9 @@ Partial Class DendroFrm
         Me.combo_XLineMin.Name = "combo_XLineMin"
         Me.FormBackPanel.Name = "FormBackPanel"
         Me.MainSplitter.Name = "MainSplitter"
+        Me.MainSplitter.Size = New System.Drawing.Size(1200, 900)
         Me.SideSplitter.Name = "SideSplitter"
+        Me.SideSplitter.Size = New System.Drawing.Size(1200, 900)
         Me.AccentBorderPanel.Name = "AccentBorderPanel"
         Me.ContentPanel.Name = "ContentPanel"
         Me.FooterBorderPanel.Name = "FooterBorderPanel"
@@ -2457,7 +2459,9 @@ Partial Class DendroFrm
         Me.HintLabel.Name = "HintLabel"
         Me.PanelFormBack1.Name = "PanelFormBack1"
         Me.SplitContainer1.Name = "SplitContainer1"
+        Me.SplitContainer1.Size = New System.Drawing.Size(1200, 900)
         Me.SplitContainer2.Name = "SplitContainer2"
+        Me.SplitContainer2.Size = New System.Drawing.Size(1200, 900)
         Me.PanelBlueBorder1.Name = "PanelBlueBorder1"
         Me.TabButtonsPanel.Name = "TabButtonsPanel"
         Me.PanelBlueBorder2.Name = "PanelBlueBorder2"
@@ -2859,6 +2863,7 @@ Partial Class DendroFrm
         Me.Check_InteriorFill.Name = "Check_InteriorFill"
         Me.PanelNC71.Name = "PanelNC71"
         Me.SplitContainer3.Name = "SplitContainer3"
+        Me.SplitContainer3.Size = New System.Drawing.Size(1200, 900)
         Me.PanelBlueBorder4.Name = "PanelBlueBorder4"
         Me.PanelNC104.Name = "PanelNC104"
         Me.PicBox.Name = "PicBox"
@@ -3025,6 +3030,7 @@ Partial Class DendroFrm
         Me.PreviewLabels.Name = "PreviewLabels"
         Me.DendroPicture.Name = "DendroPicture"
         Me.YBar_SplitContainer.Name = "YBar_SplitContainer"
+        Me.YBar_SplitContainer.Size = New System.Drawing.Size(1200, 900)
         Me.FourthRadio.Name = "FourthRadio"
         Me.FirstRadio.Name = "FirstRadio"
         Me.ThirdRadio.Name = "ThirdRadio"
@@ -3315,12 +3321,14 @@ Partial Class DendroFrm
         Me.OptionsPanel.Name = "OptionsPanel"
         Me.PreviewPanel.Name = "PreviewPanel"
         Me.MainSplitContainer.Name = "MainSplitContainer"
+        Me.MainSplitContainer.Size = New System.Drawing.Size(1200, 900)
         Me.RENLEVOPictMain.Name = "RENLEVOPictMain"
         Me.SelectOrangeButton.Name = "SelectOrangeButton"
         Me.btnMax.Name = "btnMax"
         Me.GoodPanel.Name = "GoodPanel"
         Me.buttonPanel.Name = "buttonPanel"
         Me.MaxRestorePanel.Name = "MaxRestorePanel"
+        Me.MaxRestorePanel.Size = New System.Drawing.Size(1200, 900)
         Me.SaveButton2.Name = "SaveButton2"
         Me.tbLegend.Name = "tbLegend"
         Me.picLegend.Name = "picLegend"
@@ -3332,7 +3340,9 @@ Partial Class DendroFrm
         Me.AutoCheckBox.Name = "AutoCheckBox"
         Me.TopHeadingLine.Name = "TopHeadingLine"
         Me.FixedSplitterPanel1.Name = "FixedSplitterPanel1"
+        Me.FixedSplitterPanel1.Size = New System.Drawing.Size(1200, 900)
         Me.ContentSplitter.Name = "ContentSplitter"
+        Me.ContentSplitter.Size = New System.Drawing.Size(1200, 900)
         Me.OuterShapeContainer.Name = "OuterShapeContainer"
         Me.InnerShapeContainer.Name = "InnerShapeContainer"
         Me.ShapeGroupBack.Name = "ShapeGroupBack"
@@ -3519,10 +3529,6 @@ Partial Class DendroFrm
         '
         'tabControlNC1
         '
-        Me.tabControlNC1.Controls.Add(Me.tabPage_13)
-        Me.tabControlNC1.Controls.Add(Me.tabPage_14)
-        Me.tabControlNC1.Controls.Add(Me.tabPage_15)
-        Me.tabControlNC1.Controls.Add(Me.tabPage_16)
         Me.tabControlNC1.Controls.Add(Me.tabPage4)
         Me.tabControlNC1.Controls.Add(Me.tabPage8)
         Me.tabControlNC1.Controls.Add(Me.tabPage7)
@@ -3535,25 +3541,11 @@ Partial Class DendroFrm
         Me.tabControlNC1.Controls.Add(Me.SeventhTab)
         Me.tabControlNC1.Controls.Add(Me.EighthTab)
         Me.tabControlNC1.Controls.Add(Me.NinthTab)
-        Me.tabControlNC1.Controls.Add(Me.TabPage_1)
-        Me.tabControlNC1.Controls.Add(Me.TabPage_2)
-        Me.tabControlNC1.Controls.Add(Me.TabPage_4)
-        Me.tabControlNC1.Controls.Add(Me.TabPage_6)
-        Me.tabControlNC1.Controls.Add(Me.TabPage_7)
-        Me.tabControlNC1.Controls.Add(Me.TabPage_8)
-        Me.tabControlNC1.Controls.Add(Me.TabPage_9)
-        Me.tabControlNC1.Controls.Add(Me.TabPage_10)
-        Me.tabControlNC1.Controls.Add(Me.TabPage_11)
-        Me.tabControlNC1.Controls.Add(Me.TabPage_5)
-        Me.tabControlNC1.Controls.Add(Me.TabPage_3)
-        Me.tabControlNC1.Controls.Add(Me.TabPage_12)
         Me.tabControlNC1.Controls.Add(Me.TabPage16)
         Me.tabControlNC1.Controls.Add(Me.TabPage17)
         Me.tabControlNC1.Controls.Add(Me.TabPage18)
         Me.tabControlNC1.Controls.Add(Me.TabPage1)
         Me.tabControlNC1.Controls.Add(Me.TabPage2)
-        Me.tabControlNC1.Controls.Add(Me.TabPage_17)
-        Me.tabControlNC1.Controls.Add(Me.TabPage_18)
         Me.tabControlNC1.Controls.Add(Me.TabPageFirst)
         Me.tabControlNC1.Controls.Add(Me.TabPageSecond)
         Me.tabControlNC1.Controls.Add(Me.TabPageB)
@@ -3628,6 +3620,75 @@ Partial Class DendroFrm
         Me.shapeContainer2.Shapes.Add(Me.LineShape21)
         Me.shapeContainer2.Shapes.Add(Me.RectangleBorder)
         '
+        'MainTabs
+        '
+        Me.MainTabs.Controls.Add(Me.tabPage_13)
+        Me.MainTabs.Controls.Add(Me.tabPage_14)
+        Me.MainTabs.Controls.Add(Me.tabPage_15)
+        Me.MainTabs.Controls.Add(Me.tabPage_16)
+        Me.MainTabs.Controls.Add(Me.TabPage_1)
+        Me.MainTabs.Controls.Add(Me.TabPage_2)
+        Me.MainTabs.Controls.Add(Me.TabPage_4)
+        Me.MainTabs.Controls.Add(Me.TabPage_6)
+        Me.MainTabs.Controls.Add(Me.TabPage_7)
+        Me.MainTabs.Controls.Add(Me.TabPage_8)
+        Me.MainTabs.Controls.Add(Me.TabPage_9)
+        Me.MainTabs.Controls.Add(Me.TabPage_10)
+        Me.MainTabs.Controls.Add(Me.TabPage_11)
+        Me.MainTabs.Controls.Add(Me.TabPage_5)
+        Me.MainTabs.Controls.Add(Me.TabPage_3)
+        Me.MainTabs.Controls.Add(Me.TabPage_12)
+        Me.MainTabs.Controls.Add(Me.TabPage_17)
+        Me.MainTabs.Controls.Add(Me.TabPage_18)
+        Me.tabPage_13.Controls.Add(Me.tabPanel_13)
+        Me.tabPage_14.Controls.Add(Me.tabPanel_14)
+        Me.tabPage_15.Controls.Add(Me.tabPanel_15)
+        Me.tabPage_16.Controls.Add(Me.tabPanel_16)
+        Me.TabPage_1.Controls.Add(Me.TitleLabelPanel)
+        Me.TabPage_2.Controls.Add(Me.SubtitlePanel)
+        Me.TabPage_4.Controls.Add(Me.NotesPanel)
+        Me.TabPage_6.Controls.Add(Me.StatusPanel)
+        Me.TabPage_7.Controls.Add(Me.FooterLabelPanel)
+        Me.TabPage_8.Controls.Add(Me.DetailPanel)
+        Me.TabPage_9.Controls.Add(Me.SummaryPanel)
+        Me.TabPage_10.Controls.Add(Me.ListPanel)
+        Me.TabPage_11.Controls.Add(Me.ToolbarPanel)
+        Me.TabPage_5.Controls.Add(Me.TabPanel_1)
+        Me.TabPage_3.Controls.Add(Me.TabPanel_2)
+        Me.TabPage_12.Controls.Add(Me.TabPanel_4)
+        Me.TabPage_17.Controls.Add(Me.TabPanel_6)
+        Me.TabPage_18.Controls.Add(Me.TabPanel_7)
+        Me.tabPage_13.Controls.Add(Me.TabPanel_8)
+        Me.tabPage_14.Controls.Add(Me.TabPanel_9)
+        Me.tabPage_15.Controls.Add(Me.TabPanel_10)
+        Me.tabPage_16.Controls.Add(Me.TabPanel_11)
+        Me.TabPage_1.Controls.Add(Me.TabPanel_5)
+        Me.TabPage_2.Controls.Add(Me.TabPanel_3)
+        Me.TabPage_4.Controls.Add(Me.TabPanel_12)
+        Me.TabPage_6.Controls.Add(Me.TabPanel_17)
+        Me.TabPage_7.Controls.Add(Me.TabPanel_18)
+        '
+        'ContentPanel
+        '
+        Me.ContentPanel.Controls.Add(Me.tabButton_15)
+        Me.ContentPanel.Controls.Add(Me.tabButton_14)
+        Me.ContentPanel.Controls.Add(Me.tabButton_13)
+        Me.ContentPanel.Controls.Add(Me.tabButton_16)
+        Me.ContentPanel.Controls.Add(Me.TabButton_7)
+        Me.ContentPanel.Controls.Add(Me.TabButton_10)
+        Me.ContentPanel.Controls.Add(Me.TabButton_5)
+        Me.ContentPanel.Controls.Add(Me.TabButton_4)
+        Me.ContentPanel.Controls.Add(Me.TabButton_6)
+        Me.ContentPanel.Controls.Add(Me.TabButton_8)
+        Me.ContentPanel.Controls.Add(Me.TabButton_9)
+        Me.ContentPanel.Controls.Add(Me.TabButton_3)
+        Me.ContentPanel.Controls.Add(Me.TabButton_1)
+        Me.ContentPanel.Controls.Add(Me.TabButton_2)
+        Me.ContentPanel.Controls.Add(Me.TabButton_11)
+        Me.ContentPanel.Controls.Add(Me.TabButton_12)
+        Me.ContentPanel.Controls.Add(Me.TabButton_17)
+        Me.ContentPanel.Controls.Add(Me.TabButton_18)
+        '
         'DendroFrm
         '
         Me.ClientSize = New System.Drawing.Size(1000, 700)
@@ -3643,12 +3704,6 @@ Partial Class DendroFrm
         Me.Controls.Add(Me.panelNC65)
         Me.Controls.Add(Me.panelNC64)
         Me.Controls.Add(Me.panelNC63)
-        Me.Controls.Add(Me.tabButton_15)
-        Me.Controls.Add(Me.tabButton_14)
-        Me.Controls.Add(Me.tabButton_13)
-        Me.Controls.Add(Me.tabPanel_13)
-        Me.Controls.Add(Me.tabPanel_14)
-        Me.Controls.Add(Me.tabPanel_15)
         Me.Controls.Add(Me.panelNC2)
         Me.Controls.Add(Me.headingUnderline5)
         Me.Controls.Add(Me.panelNC3)
@@ -3665,8 +3720,6 @@ Partial Class DendroFrm
         Me.Controls.Add(Me.headingUnderline36)
         Me.Controls.Add(Me.panelNC77)
         Me.Controls.Add(Me.headingUnderline37)
-        Me.Controls.Add(Me.tabButton_16)
-        Me.Controls.Add(Me.tabPanel_16)
         Me.Controls.Add(Me.labelNC10)
         Me.Controls.Add(Me.panelNC106)
         Me.Controls.Add(Me.headingUnderline46)
@@ -3880,15 +3933,6 @@ Partial Class DendroFrm
         Me.Controls.Add(Me.UndoButton)
         Me.Controls.Add(Me.RedoButton)
         Me.Controls.Add(Me.MainTabs)
-        Me.Controls.Add(Me.TitleLabelPanel)
-        Me.Controls.Add(Me.SubtitlePanel)
-        Me.Controls.Add(Me.NotesPanel)
-        Me.Controls.Add(Me.StatusPanel)
-        Me.Controls.Add(Me.FooterLabelPanel)
-        Me.Controls.Add(Me.DetailPanel)
-        Me.Controls.Add(Me.SummaryPanel)
-        Me.Controls.Add(Me.ListPanel)
-        Me.Controls.Add(Me.ToolbarPanel)
         Me.Controls.Add(Me.SidePanel)
         Me.Controls.Add(Me.AccentTopPanel)
         Me.Controls.Add(Me.TitleLabel)
@@ -3910,26 +3954,7 @@ Partial Class DendroFrm
         Me.Controls.Add(Me.Panel_Buttons)
         Me.Controls.Add(Me.Btn_Cancel)
         Me.Controls.Add(Me.Btn_OK)
-        Me.Controls.Add(Me.TabButton_7)
-        Me.Controls.Add(Me.TabButton_10)
-        Me.Controls.Add(Me.TabButton_5)
-        Me.Controls.Add(Me.TabButton_4)
-        Me.Controls.Add(Me.TabButton_6)
-        Me.Controls.Add(Me.TabButton_8)
-        Me.Controls.Add(Me.TabButton_9)
-        Me.Controls.Add(Me.TabButton_3)
-        Me.Controls.Add(Me.TabButton_1)
-        Me.Controls.Add(Me.TabButton_2)
         Me.Controls.Add(Me.TabControl1)
-        Me.Controls.Add(Me.TabPanel_1)
-        Me.Controls.Add(Me.TabPanel_2)
-        Me.Controls.Add(Me.TabPanel_4)
-        Me.Controls.Add(Me.TabPanel_6)
-        Me.Controls.Add(Me.TabPanel_7)
-        Me.Controls.Add(Me.TabPanel_8)
-        Me.Controls.Add(Me.TabPanel_9)
-        Me.Controls.Add(Me.TabPanel_10)
-        Me.Controls.Add(Me.TabPanel_11)
         Me.Controls.Add(Me.Panel4)
         Me.Controls.Add(Me.PanelBlueTop1)
         Me.Controls.Add(Me.Label1)
@@ -3992,9 +4017,6 @@ Partial Class DendroFrm
         Me.Controls.Add(Me.Btn_LeftMinorTick)
         Me.Controls.Add(Me.Btn_LeftRefLabFont)
         Me.Controls.Add(Me.Btn_BottomRefLabFont)
-        Me.Controls.Add(Me.TabButton_11)
-        Me.Controls.Add(Me.TabPanel_5)
-        Me.Controls.Add(Me.TabPanel_3)
         Me.Controls.Add(Me.Check_MajorTicksRight)
         Me.Controls.Add(Me.Check_MajorTicksLeft)
         Me.Controls.Add(Me.Check_MinorTicksRight)
@@ -4077,8 +4099,6 @@ Partial Class DendroFrm
         Me.Controls.Add(Me.Spin_BorderBottom)
         Me.Controls.Add(Me.Spin_BorderRight)
         Me.Controls.Add(Me.Spin_BorderLeft)
-        Me.Controls.Add(Me.TabButton_12)
-        Me.Controls.Add(Me.TabPanel_12)
         Me.Controls.Add(Me.PanelBlueBorder3)
         Me.Controls.Add(Me.PanelNC40)
         Me.Controls.Add(Me.HeadingUnderline17)
@@ -4307,10 +4327,6 @@ Partial Class DendroFrm
         Me.Controls.Add(Me.MenuStrip1)
         Me.Controls.Add(Me.Panel_Help)
         Me.Controls.Add(Me.Btn_Help)
-        Me.Controls.Add(Me.TabButton_17)
-        Me.Controls.Add(Me.TabButton_18)
-        Me.Controls.Add(Me.TabPanel_17)
-        Me.Controls.Add(Me.TabPanel_18)
         Me.Controls.Add(Me.Label150)
         Me.Controls.Add(Me.Label149)
         Me.Controls.Add(Me.Label14)
