@@ -138,10 +138,8 @@ Partial Class HistogramFrm
     Friend WithEvents SpinBoxControl56 As RenlevoControls.SpinBoxNC
     Friend WithEvents HistogramWorker As System.ComponentModel.BackgroundWorker
     Friend WithEvents ChartPictureBox As System.Windows.Forms.PictureBox
-    Friend WithEvents SpinBox13ValueChanged As RenlevoControls.SpinBoxNC
     Friend WithEvents Button9 As RenlevoControls.ButtonNC
     Friend WithEvents Button7 As RenlevoControls.ButtonNC
-    Friend WithEvents OnComboSelectionChanged As RenlevoControls.ComboBoxNC
     Friend WithEvents BinWidthLabel As RenlevoControls.LabelNC
     Friend WithEvents SplitContainer53 As System.Windows.Forms.SplitContainer
     Friend WithEvents TabControlNc26 As System.Windows.Forms.TabControl
@@ -1201,10 +1199,15 @@ Partial Class HistogramFrm
         Return ListBox27
     End Function
 
+    Friend WithEvents RectangleShape As Microsoft.VisualBasic.PowerPacks.RectangleShape
+    Friend WithEvents ButtonOrange As RenlevoControls.ButtonOrange
+
     'NOTE: The following procedure is required by the Windows Form Designer
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeDesignerComponent()
         Me._components = New System.ComponentModel.Container()
+        Me.RectangleShape = New Microsoft.VisualBasic.PowerPacks.RectangleShape()
+        Me.ButtonOrange = New RenlevoControls.ButtonOrange()
         Me.comboXCrossesYTop = New RenlevoControls.ComboBoxNC()
         Me.panelNC47 = New RenlevoControls.PanelNC()
         Me.comboXCrossesYBottom = New RenlevoControls.ComboBoxNC()
@@ -2134,10 +2137,8 @@ Partial Class HistogramFrm
         Me.SpinBoxControl56 = New RenlevoControls.SpinBoxNC()
         Me.HistogramWorker = New System.ComponentModel.BackgroundWorker()
         Me.ChartPictureBox = New System.Windows.Forms.PictureBox()
-        Me.SpinBox13ValueChanged = New RenlevoControls.SpinBoxNC()
         Me.Button9 = New RenlevoControls.ButtonNC()
         Me.Button7 = New RenlevoControls.ButtonNC()
-        Me.OnComboSelectionChanged = New RenlevoControls.ComboBoxNC()
         Me.BinWidthLabel = New RenlevoControls.LabelNC()
         Me.SplitContainer53 = New System.Windows.Forms.SplitContainer()
         Me.TabControlNc26 = New System.Windows.Forms.TabControl()
@@ -2629,6 +2630,7 @@ Partial Class HistogramFrm
         Me.ButtonOne = New RenlevoControls.ButtonNC()
         Me.CancelInteractiveCheckBox = New RenlevoControls.CheckBoxNC()
         Me.SuspendLayout()
+        Me.ButtonOrange.Name = "ButtonOrange"
         Me.comboXCrossesYTop.Name = "comboXCrossesYTop"
         Me.panelNC47.Name = "panelNC47"
         Me.comboXCrossesYBottom.Name = "comboXCrossesYBottom"
@@ -3559,10 +3561,8 @@ Partial Class HistogramFrm
         Me.SpinBoxControl66.Name = "SpinBoxControl66"
         Me.SpinBoxControl56.Name = "SpinBoxControl56"
         Me.ChartPictureBox.Name = "ChartPictureBox"
-        Me.SpinBox13ValueChanged.Name = "SpinBox13ValueChanged"
         Me.Button9.Name = "Button9"
         Me.Button7.Name = "Button7"
-        Me.OnComboSelectionChanged.Name = "OnComboSelectionChanged"
         Me.BinWidthLabel.Name = "BinWidthLabel"
         Me.SplitContainer53.Name = "SplitContainer53"
         Me.SplitContainer53.Size = New System.Drawing.Size(1200, 900)
@@ -4099,6 +4099,7 @@ Partial Class HistogramFrm
         '
         'ShapeContainer2
         '
+        Me.ShapeContainer2.Shapes.Add(Me.RectangleShape)
         Me.ShapeContainer2.Shapes.Add(Me.RectangleShape1)
         '
         'MainTabControl
@@ -4116,9 +4117,9 @@ Partial Class HistogramFrm
         Me.MainTabControl.Controls.Add(Me.TabPage17)
         Me.MainTabControl.Controls.Add(Me.TabPage6b)
         Me.MainTabControl.Controls.Add(Me.TabPage7)
-        Me.MainTabControl.Controls.Add(Me.TabPage1b)
-        Me.MainTabControl.Controls.Add(Me.TabPage2b)
-        Me.MainTabControl.Controls.Add(Me.TabPage8b)
+        Me.TabControlNc26.Controls.Add(Me.TabPage1b)
+        Me.TabControlNc26.Controls.Add(Me.TabPage2b)
+        Me.TabControlNc26.Controls.Add(Me.TabPage8b)
         Me.MainTabControl.Controls.Add(Me.TabPage9b)
         Me.MainTabControl.Controls.Add(Me.TabPage10)
         Me.MainTabControl.Controls.Add(Me.TabPage11)
@@ -4999,10 +5000,8 @@ Partial Class HistogramFrm
         Me.Controls.Add(Me.SpinBoxControl66)
         Me.Controls.Add(Me.SpinBoxControl56)
         Me.Controls.Add(Me.ChartPictureBox)
-        Me.Controls.Add(Me.SpinBox13ValueChanged)
         Me.Controls.Add(Me.Button9)
         Me.Controls.Add(Me.Button7)
-        Me.Controls.Add(Me.OnComboSelectionChanged)
         Me.Controls.Add(Me.BinWidthLabel)
         Me.Controls.Add(Me.SplitContainer53)
         Me.Controls.Add(Me.TabControlNc26)
@@ -5491,6 +5490,7 @@ Partial Class HistogramFrm
         Me.Controls.Add(Me.CloseButton)
         Me.Controls.Add(Me.ButtonOne)
         Me.Controls.Add(Me.CancelInteractiveCheckBox)
+        Me.Controls.Add(Me.ButtonOrange)
         Me.Name = "HistogramFrm"
         Me.ResumeLayout(False)
     End Sub
