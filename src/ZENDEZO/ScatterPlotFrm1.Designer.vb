@@ -1156,7 +1156,6 @@ Partial Public NotInheritable Class ScatterPlotFrm1
     Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
     Friend WithEvents PictureBoxNC1 As System.Windows.Forms.PictureBox
     Friend WithEvents ButtonB As RenlevoControls.ButtonNC
-    Friend WithEvents HandleOptionButtonClick As RenlevoControls.ButtonNC
     Friend WithEvents Button114 As RenlevoControls.ButtonNC
     Friend WithEvents ButtonE As RenlevoControls.ButtonNC
     Friend WithEvents Button133 As RenlevoControls.ButtonNC
@@ -1519,8 +1518,6 @@ Partial Public NotInheritable Class ScatterPlotFrm1
     Friend WithEvents GridLine2aPanel As RenlevoControls.PanelNC
     Friend WithEvents ButtonNC2 As RenlevoControls.ButtonNC
     Friend WithEvents PanelCurvedNC1 As RenlevoControls.PanelCurvedNC
-    Friend WithEvents ButtonAfterFunc As RenlevoControls.ButtonNC
-    Friend WithEvents CheckBoxCheck As RenlevoControls.CheckBoxNC
     Friend WithEvents PrintMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ContentPanel4 As RenlevoControls.PanelNC
     Friend WithEvents OrangeButton4 As RenlevoControls.ButtonOrange
@@ -3440,7 +3437,6 @@ Partial Public NotInheritable Class ScatterPlotFrm1
         Me.BackgroundWorker1 = New System.ComponentModel.BackgroundWorker()
         Me.PictureBoxNC1 = New System.Windows.Forms.PictureBox()
         Me.ButtonB = New RenlevoControls.ButtonNC()
-        Me.HandleOptionButtonClick = New RenlevoControls.ButtonNC()
         Me.Button114 = New RenlevoControls.ButtonNC()
         Me.ButtonE = New RenlevoControls.ButtonNC()
         Me.Button133 = New RenlevoControls.ButtonNC()
@@ -3803,8 +3799,6 @@ Partial Public NotInheritable Class ScatterPlotFrm1
         Me.GridLine2aPanel = New RenlevoControls.PanelNC()
         Me.ButtonNC2 = New RenlevoControls.ButtonNC()
         Me.PanelCurvedNC1 = New RenlevoControls.PanelCurvedNC()
-        Me.ButtonAfterFunc = New RenlevoControls.ButtonNC()
-        Me.CheckBoxCheck = New RenlevoControls.CheckBoxNC()
         Me.PrintMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ContentPanel4 = New RenlevoControls.PanelNC()
         Me.OrangeButton4 = New RenlevoControls.ButtonOrange()
@@ -5630,7 +5624,6 @@ Partial Public NotInheritable Class ScatterPlotFrm1
         Me.TextBoxH.Name = "TextBoxH"
         Me.PictureBoxNC1.Name = "PictureBoxNC1"
         Me.ButtonB.Name = "ButtonB"
-        Me.HandleOptionButtonClick.Name = "HandleOptionButtonClick"
         Me.Button114.Name = "Button114"
         Me.ButtonE.Name = "ButtonE"
         Me.Button133.Name = "Button133"
@@ -5993,8 +5986,6 @@ Partial Public NotInheritable Class ScatterPlotFrm1
         Me.GridLine2aPanel.Name = "GridLine2aPanel"
         Me.ButtonNC2.Name = "ButtonNC2"
         Me.PanelCurvedNC1.Name = "PanelCurvedNC1"
-        Me.ButtonAfterFunc.Name = "ButtonAfterFunc"
-        Me.CheckBoxCheck.Name = "CheckBoxCheck"
         Me.PrintMenuItem.Name = "PrintMenuItem"
         Me.ContentPanel4.Name = "ContentPanel4"
         Me.OrangeButton4.Name = "OrangeButton4"
@@ -7836,7 +7827,6 @@ Partial Public NotInheritable Class ScatterPlotFrm1
         Me.Controls.Add(Me.TextBoxH)
         Me.Controls.Add(Me.PictureBoxNC1)
         Me.Controls.Add(Me.ButtonB)
-        Me.Controls.Add(Me.HandleOptionButtonClick)
         Me.Controls.Add(Me.Button114)
         Me.Controls.Add(Me.ButtonE)
         Me.Controls.Add(Me.Button133)
@@ -8199,8 +8189,6 @@ Partial Public NotInheritable Class ScatterPlotFrm1
         Me.Controls.Add(Me.GridLine2aPanel)
         Me.Controls.Add(Me.ButtonNC2)
         Me.Controls.Add(Me.PanelCurvedNC1)
-        Me.Controls.Add(Me.ButtonAfterFunc)
-        Me.Controls.Add(Me.CheckBoxCheck)
         Me.Controls.Add(Me.ContentPanel4)
         Me.Controls.Add(Me.OrangeButton4)
         Me.Controls.Add(Me.OrangeButton7)
