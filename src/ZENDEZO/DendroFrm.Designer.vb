@@ -385,7 +385,6 @@ Partial Class DendroFrm
     Friend WithEvents ActionButton As RenlevoControls.ButtonNC
     Friend WithEvents AutoCheckBox As RenlevoControls.CheckBoxNC
     Friend WithEvents TopHeadingLine As RenlevoControls.HeadingLine
-    Friend WithEvents FixedSplitterPanel1 As System.Windows.Forms.SplitContainer
     Friend WithEvents ContentSplitter As System.Windows.Forms.SplitContainer
     Friend WithEvents RectangleBorder As Microsoft.VisualBasic.PowerPacks.RectangleShape
     Friend WithEvents OuterShapeContainer As Microsoft.VisualBasic.PowerPacks.ShapeContainer
@@ -1958,7 +1957,6 @@ Partial Class DendroFrm
         Me.ActionButton = New RenlevoControls.ButtonNC()
         Me.AutoCheckBox = New RenlevoControls.CheckBoxNC()
         Me.TopHeadingLine = New RenlevoControls.HeadingLine()
-        Me.FixedSplitterPanel1 = New System.Windows.Forms.SplitContainer()
         Me.ContentSplitter = New System.Windows.Forms.SplitContainer()
         Me.RectangleBorder = New Microsoft.VisualBasic.PowerPacks.RectangleShape()
         Me.OuterShapeContainer = New Microsoft.VisualBasic.PowerPacks.ShapeContainer()
@@ -3339,8 +3337,6 @@ Partial Class DendroFrm
         Me.ActionButton.Name = "ActionButton"
         Me.AutoCheckBox.Name = "AutoCheckBox"
         Me.TopHeadingLine.Name = "TopHeadingLine"
-        Me.FixedSplitterPanel1.Name = "FixedSplitterPanel1"
-        Me.FixedSplitterPanel1.Size = New System.Drawing.Size(1200, 900)
         Me.ContentSplitter.Name = "ContentSplitter"
         Me.ContentSplitter.Size = New System.Drawing.Size(1200, 900)
         Me.OuterShapeContainer.Name = "OuterShapeContainer"
@@ -4760,7 +4756,6 @@ Partial Class DendroFrm
         Me.Controls.Add(Me.ActionButton)
         Me.Controls.Add(Me.AutoCheckBox)
         Me.Controls.Add(Me.TopHeadingLine)
-        Me.Controls.Add(Me.FixedSplitterPanel1)
         Me.Controls.Add(Me.ContentSplitter)
         Me.Controls.Add(Me.OuterShapeContainer)
         Me.Controls.Add(Me.InnerShapeContainer)
