@@ -145,7 +145,7 @@ Partial Public NotInheritable Class ParetoFrm
 
             ' The series label options for font, layout and size all resolve the selected series
             ' label through _intArray3.
-            Case GetCheckBox28().Name : cf = _intArray3(ParetoCheckedList01.SelectedIndex + 1) : CB = GetCheckBox28() : P = Button093 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.SLab(cf).CustomFont) : SetButton(CType(P, ButtonNC)) : SetCheckBox2(CType(CB, CheckBoxNC))
+            Case GetCheckBox28().Name : cf = _intArray3(ParetoCheckedList01.SelectedIndex + 1) : CB = GetCheckBox28() : P = Button093 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.SLab(cf).CustomFont) : Button093 = CType(P, ButtonNC) : SetCheckBox2(CType(CB, CheckBoxNC))
             Case GetCheckBox12().Name : cg = _intArray3(ParetoCheckedList01.SelectedIndex + 1) : CB = GetCheckBox12() : P = Button082 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.SLab(cg).CustomLayout) : SetButton083(CType(P, ButtonNC)) : SetCheckBox1(CType(CB, CheckBoxNC))
             Case GetCheckBox8().Name : ch = _intArray3(ParetoCheckedList01.SelectedIndex + 1) : CB = GetCheckBox8() : P = Panel73 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.SLab(ch).CustomSize) : SetPanel73(CType(P, PanelNC)) : SetCheckBox8(CType(CB, CheckBoxNC))
 

@@ -770,9 +770,6 @@ Partial Class ParetoFrm
     Friend Sub SetCheckBox04(value As RenlevoControls.CheckBoxNC)
         CheckBox04 = value
     End Sub
-    Friend Sub SetButton(value As RenlevoControls.SplitButton)
-        Button = value
-    End Sub
     Friend Sub SetCheckBox2(value As RenlevoControls.CheckBoxNC)
         checkBox2 = value
     End Sub
@@ -818,10 +815,13 @@ Partial Class ParetoFrm
 
     Friend WithEvents FooterLine As RenlevoControls.HeadingLine
 
+    Friend WithEvents RectangleShape As Microsoft.VisualBasic.PowerPacks.RectangleShape
+
     'NOTE: The following procedure is required by the Windows Form Designer
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me._components = New System.ComponentModel.Container()
+        Me.RectangleShape = New Microsoft.VisualBasic.PowerPacks.RectangleShape()
         Me.FooterLine = New RenlevoControls.HeadingLine()
         Me.ExportSplit = New RenlevoControls.SplitButton()
         Me.SplitButton1 = New RenlevoControls.SplitButton()
@@ -3836,6 +3836,7 @@ Partial Class ParetoFrm
         '
         'shapeContainer2
         '
+        Me.shapeContainer2.Shapes.Add(Me.RectangleShape)
         Me.shapeContainer2.Shapes.Add(Me.RectangleShape1)
         '
         'MainTabControl
