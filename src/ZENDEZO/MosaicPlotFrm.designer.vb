@@ -700,10 +700,13 @@ Partial Class MosaicPlotFrm
         Return RectangleShape1
     End Function
 
+    Friend WithEvents CheckBox As RenlevoControls.CheckBoxNC
+
     'NOTE: The following procedure is required by the Windows Form Designer
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me._components = New System.ComponentModel.Container()
+        Me.CheckBox = New RenlevoControls.CheckBoxNC()
         Me.btnTitleBottom2Font = New RenlevoControls.ButtonNC()
         Me.btnTitleTop2Font = New RenlevoControls.ButtonNC()
         Me.comboTitleBottom2 = New RenlevoControls.ComboBoxNC()
@@ -2277,6 +2280,7 @@ Partial Class MosaicPlotFrm
         Me.ButtonOrange2 = New RenlevoControls.ButtonOrange()
         Me.LeftLine = New RenlevoControls.HeadingLine()
         Me.SuspendLayout()
+        Me.CheckBox.Name = "CheckBox"
         Me.btnTitleBottom2Font.Name = "btnTitleBottom2Font"
         Me.btnTitleTop2Font.Name = "btnTitleTop2Font"
         Me.comboTitleBottom2.Name = "comboTitleBottom2"
@@ -5433,6 +5437,7 @@ Partial Class MosaicPlotFrm
         Me.Controls.Add(Me.OrangeButton)
         Me.Controls.Add(Me.ButtonOrange2)
         Me.Controls.Add(Me.LeftLine)
+        Me.Controls.Add(Me.CheckBox)
         Me.Name = "MosaicPlotFrm"
         Me.ResumeLayout(False)
     End Sub
