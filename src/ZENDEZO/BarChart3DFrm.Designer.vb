@@ -3202,7 +3202,7 @@ Partial Class BarChart3DFrm
         'shapeContainer2
         '
         Me.shapeContainer2.Shapes.Add(Me.rectangleShape1)
-        Me.shapeContainer2.Shapes.Add(Me.DropDownLineShape)
+        Me.DropDownLineShape.Name = "DropDownLineShape"
         '
         'TabControl1
         '
@@ -4508,6 +4508,7 @@ Partial Class BarChart3DFrm
         Me.Controls.Add(Me.ChartCheckBox)
         Me.Controls.Add(Me.ClickButton)
         Me.Controls.Add(Me.ResultPanel)
+        Me.Controls.Add(Me.DropDownLineShape)
         Me.Name = "BarChart3DFrm"
         Me.ResumeLayout(False)
     End Sub
