@@ -603,6 +603,10 @@ Partial Class ContourPlotFrm
         Return TextBoxNCSlot48
     End Function
 
+    Friend Function GetPanelThree2() As RenlevoControls.PanelNC
+        Return PanelThree2
+    End Function
+
     'NOTE: The following procedure is required by the Windows Form Designer
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
