@@ -4,7 +4,7 @@ Namespace ZENDEZO
 
         'Required by the Windows Form Designer
 
-        Friend WithEvents OrangeButton As RenlevoControls.ButtonOrange = New RenlevoControls.ButtonOrange()
+        Private _orangeButton As RenlevoControls.ButtonOrange = New RenlevoControls.ButtonOrange()
         Private _isFlagSet2 As Boolean = False
         Private _groupCountChanged As Integer = 0
         Private _eventsWired As Boolean = False

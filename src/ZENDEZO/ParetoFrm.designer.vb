@@ -817,10 +817,13 @@ Partial Class ParetoFrm
 
     Friend WithEvents RectangleShape As Microsoft.VisualBasic.PowerPacks.RectangleShape
 
+    Friend OrangeButton As RenlevoControls.ButtonOrange
+
     'NOTE: The following procedure is required by the Windows Form Designer
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me._components = New System.ComponentModel.Container()
+        Me.OrangeButton = New RenlevoControls.ButtonOrange()
         Me.RectangleShape = New Microsoft.VisualBasic.PowerPacks.RectangleShape()
         Me.FooterLine = New RenlevoControls.HeadingLine()
         Me.ExportSplit = New RenlevoControls.SplitButton()
@@ -2283,6 +2286,7 @@ Partial Class ParetoFrm
         Me.Button = New RenlevoControls.SplitButton()
         Me.CheckBox110 = New RenlevoControls.CheckBoxNC()
         Me.SuspendLayout()
+        Me.OrangeButton.Name = "OrangeButton"
         Me.FooterLine.Name = "FooterLine"
         Me.ExportSplit.Name = "ExportSplit"
         Me.SplitButton1.Name = "SplitButton1"
@@ -5214,6 +5218,7 @@ Partial Class ParetoFrm
         Me.Controls.Add(Me.Button)
         Me.Controls.Add(Me.CheckBox110)
         Me.Controls.Add(Me.FooterLine)
+        Me.Controls.Add(Me.OrangeButton)
         Me.Name = "ParetoFrm"
         Me.ResumeLayout(False)
     End Sub
