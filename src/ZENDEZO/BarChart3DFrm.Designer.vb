@@ -181,7 +181,7 @@ Partial Class BarChart3DFrm
     Friend WithEvents SpinBox9 As RenlevoControls.SpinBoxNC
     Friend WithEvents LightColorSplitButton As RenlevoControls.SplitButton
     Friend WithEvents SpinBox As RenlevoControls.SpinBoxNC
-    Friend WithEvents CurvedPanel As RenlevoControls.PanelNC
+    Friend WithEvents CurvedPanel As RenlevoControls.PanelCurvedNC
     Friend WithEvents ContentPanel As RenlevoControls.PanelNC
     Friend WithEvents SplitContainer As System.Windows.Forms.SplitContainer
     Friend WithEvents Slot35 As RenlevoControls.SplitButton
@@ -1886,7 +1886,7 @@ Partial Class BarChart3DFrm
         Me.SpinBox9 = New RenlevoControls.SpinBoxNC()
         Me.LightColorSplitButton = New RenlevoControls.SplitButton()
         Me.SpinBox = New RenlevoControls.SpinBoxNC()
-        Me.CurvedPanel = New RenlevoControls.PanelNC()
+        Me.CurvedPanel = New RenlevoControls.PanelCurvedNC()
         Me.ContentPanel = New RenlevoControls.PanelNC()
         Me.SplitContainer = New System.Windows.Forms.SplitContainer()
         Me.Slot35 = New RenlevoControls.SplitButton()

@@ -249,7 +249,7 @@ Partial Class ContourPlotFrm
     Friend WithEvents ComboBoxFive As RenlevoControls.ComboBoxNC
     Friend WithEvents ComboBoxFour As RenlevoControls.ComboBoxNC
     Friend WithEvents ExportButton As RenlevoControls.ButtonNC
-    Friend WithEvents CurvedPanel As RenlevoControls.PanelNC
+    Friend WithEvents CurvedPanel As RenlevoControls.PanelCurvedNC
     Friend WithEvents AxisPanel As RenlevoControls.PanelNC
     Friend WithEvents MainSplitContainer As System.Windows.Forms.SplitContainer
     Friend WithEvents ContoursCheckBox As RenlevoControls.CheckBoxNC
@@ -2386,7 +2386,7 @@ Partial Class ContourPlotFrm
         Me.ComboBoxFive = New RenlevoControls.ComboBoxNC()
         Me.ComboBoxFour = New RenlevoControls.ComboBoxNC()
         Me.ExportButton = New RenlevoControls.ButtonNC()
-        Me.CurvedPanel = New RenlevoControls.PanelNC()
+        Me.CurvedPanel = New RenlevoControls.PanelCurvedNC()
         Me.AxisPanel = New RenlevoControls.PanelNC()
         Me.MainSplitContainer = New System.Windows.Forms.SplitContainer()
         Me.ContoursCheckBox = New RenlevoControls.CheckBoxNC()

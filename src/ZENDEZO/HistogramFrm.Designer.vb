@@ -594,7 +594,7 @@ Partial Class HistogramFrm
     Friend WithEvents CheckBoxNc19 As RenlevoControls.CheckBoxNC
     Friend WithEvents PanelNc09 As RenlevoControls.PanelNC
     Friend WithEvents PrimaryButton As RenlevoControls.ButtonNC
-    Friend WithEvents CurvedPanel As RenlevoControls.PanelNC
+    Friend WithEvents CurvedPanel As RenlevoControls.PanelCurvedNC
     Friend WithEvents TitlePanel As RenlevoControls.PanelNC
     Friend WithEvents RadioButton16 As RenlevoControls.RadioButtonNC
     Friend WithEvents RadioButton15 As RenlevoControls.RadioButtonNC
@@ -2593,7 +2593,7 @@ Partial Class HistogramFrm
         Me.CheckBoxNc19 = New RenlevoControls.CheckBoxNC()
         Me.PanelNc09 = New RenlevoControls.PanelNC()
         Me.PrimaryButton = New RenlevoControls.ButtonNC()
-        Me.CurvedPanel = New RenlevoControls.PanelNC()
+        Me.CurvedPanel = New RenlevoControls.PanelCurvedNC()
         Me.TitlePanel = New RenlevoControls.PanelNC()
         Me.RadioButton16 = New RenlevoControls.RadioButtonNC()
         Me.RadioButton15 = New RenlevoControls.RadioButtonNC()

@@ -373,7 +373,7 @@ Partial Class MosaicPlotFrm
     Friend WithEvents SpacingSpin As RenlevoControls.SpinBoxNC
     Friend WithEvents MarginSpin As RenlevoControls.SpinBoxNC
     Friend WithEvents FirstButton As RenlevoControls.ButtonNC
-    Friend WithEvents CurvedPanel As RenlevoControls.PanelNC
+    Friend WithEvents CurvedPanel As RenlevoControls.PanelCurvedNC
     Friend WithEvents FifthPanel As RenlevoControls.PanelNC
     Friend WithEvents ListBox1 As RenlevoControls.ListBoxNC
     Friend WithEvents ListBox2 As RenlevoControls.ListBoxNC
@@ -2215,7 +2215,7 @@ Partial Class MosaicPlotFrm
         Me.SpacingSpin = New RenlevoControls.SpinBoxNC()
         Me.MarginSpin = New RenlevoControls.SpinBoxNC()
         Me.FirstButton = New RenlevoControls.ButtonNC()
-        Me.CurvedPanel = New RenlevoControls.PanelNC()
+        Me.CurvedPanel = New RenlevoControls.PanelCurvedNC()
         Me.FifthPanel = New RenlevoControls.PanelNC()
         Me.ListBox1 = New RenlevoControls.ListBoxNC()
         Me.ListBox2 = New RenlevoControls.ListBoxNC()

@@ -279,7 +279,7 @@ Partial Class ParetoFrm
     Friend WithEvents EnableCheckBox As RenlevoControls.CheckBoxNC
     Friend WithEvents CheckBox062 As RenlevoControls.CheckBoxNC
     Friend WithEvents CheckBox11 As RenlevoControls.CheckBoxNC
-    Friend WithEvents CurvedPanel As RenlevoControls.PanelNC
+    Friend WithEvents CurvedPanel As RenlevoControls.PanelCurvedNC
     Friend WithEvents OptionCheck As RenlevoControls.CheckBoxNC
     Friend WithEvents PreviewPicture As System.Windows.Forms.PictureBox
     Friend WithEvents ContentPanel2 As RenlevoControls.PanelNC
@@ -2251,7 +2251,7 @@ Partial Class ParetoFrm
         Me.EnableCheckBox = New RenlevoControls.CheckBoxNC()
         Me.CheckBox062 = New RenlevoControls.CheckBoxNC()
         Me.CheckBox11 = New RenlevoControls.CheckBoxNC()
-        Me.CurvedPanel = New RenlevoControls.PanelNC()
+        Me.CurvedPanel = New RenlevoControls.PanelCurvedNC()
         Me.OptionCheck = New RenlevoControls.CheckBoxNC()
         Me.PreviewPicture = New System.Windows.Forms.PictureBox()
         Me.ContentPanel2 = New RenlevoControls.PanelNC()

@@ -428,7 +428,7 @@ Partial Class QCPlotFrm
     Friend WithEvents ComboBox1 As RenlevoControls.ComboBoxNC
     Friend WithEvents ComboBox2 As RenlevoControls.ComboBoxNC
     Friend WithEvents CollapseButton As RenlevoControls.ButtonNC
-    Friend WithEvents CurvedPanel As RenlevoControls.PanelNC
+    Friend WithEvents CurvedPanel As RenlevoControls.PanelCurvedNC
     Friend WithEvents OptionsPanel As RenlevoControls.PanelNC
     Friend WithEvents MainSplitContainer As System.Windows.Forms.SplitContainer
     Friend WithEvents PanelZoomMain As RenlevoControls.PanelNC
@@ -2514,7 +2514,7 @@ Partial Class QCPlotFrm
         Me.ComboBox1 = New RenlevoControls.ComboBoxNC()
         Me.ComboBox2 = New RenlevoControls.ComboBoxNC()
         Me.CollapseButton = New RenlevoControls.ButtonNC()
-        Me.CurvedPanel = New RenlevoControls.PanelNC()
+        Me.CurvedPanel = New RenlevoControls.PanelCurvedNC()
         Me.OptionsPanel = New RenlevoControls.PanelNC()
         Me.MainSplitContainer = New System.Windows.Forms.SplitContainer()
         Me.PanelZoomMain = New RenlevoControls.PanelNC()
