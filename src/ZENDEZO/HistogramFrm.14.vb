@@ -487,18 +487,18 @@ Namespace ZENDEZO
 			btn = GetButton15()
 			AttachButtonClickHandler(btn)
 			Button152 = btn
-			btn = GetLeftRefLabFormat()
+			btn = LeftRefLabFormat
 			AttachButtonClickHandler(btn)
-			SetLeftRefLabFormat(btn)
-			btn = GetRightRefLabFormat()
+			LeftRefLabFormat = btn
+			btn = RightRefLabFormat
 			AttachButtonClickHandler(btn)
-			SetRightRefLabFormat(btn)
-			btn = GetTopRefLabFormat()
+			RightRefLabFormat = btn
+			btn = TopRefLabFormat
 			AttachButtonClickHandler(btn)
-			SetTopRefLabFormat(btn)
-			btn = GetBottomRefLabFormat()
+			TopRefLabFormat = btn
+			btn = BottomRefLabFormat
 			AttachButtonClickHandler(btn)
-			SetBottomRefLabFormat(btn)
+			BottomRefLabFormat = btn
 
 			' Tick marks
 

@@ -250,19 +250,19 @@ Partial Public Class HistogramFrm
 				_intSetting3 = 220
 				Reporting.PlotFormFactory.ShowAxisExtendDialog(_histogram.Meta, Reporting.ResourceStrings.ReadString(51528), _formTypeCode)
 				
-			Case GetLeftRefLabFormat.Name
+			Case LeftRefLabFormat.Name
 				_intSetting3 = 230
 				Reporting.LineStyleEditor.EditNumberFormat(Reporting.ResourceStrings.ReadString(51553), _histogram.Axis(0).Ref.Format, _formTypeCode)
 				
-			Case GetRightRefLabFormat.Name
+			Case RightRefLabFormat.Name
 				_intSetting3 = 231
 				Reporting.LineStyleEditor.EditNumberFormat(Reporting.ResourceStrings.ReadString(51586), _histogram.Axis(1).Ref.Format, _formTypeCode)
 				
-			Case GetTopRefLabFormat.Name
+			Case TopRefLabFormat.Name
 				_intSetting3 = 232
 				Reporting.LineStyleEditor.EditNumberFormat(Reporting.ResourceStrings.ReadString(51621), _histogram.Axis(2).Ref.Format, _formTypeCode)
 				
-			Case GetBottomRefLabFormat.Name
+			Case BottomRefLabFormat.Name
 				_intSetting3 = 233
 				Reporting.LineStyleEditor.EditNumberFormat(Reporting.ResourceStrings.ReadString(51652), _histogram.Axis(3).Ref.Format, _formTypeCode)
 				

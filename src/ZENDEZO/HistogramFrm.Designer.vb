@@ -1202,10 +1202,19 @@ Partial Class HistogramFrm
     Friend WithEvents RectangleShape As Microsoft.VisualBasic.PowerPacks.RectangleShape
     Friend WithEvents ButtonOrange As RenlevoControls.ButtonOrange
 
+    Friend WithEvents LeftRefLabFormat As RenlevoControls.ButtonNC
+    Friend WithEvents RightRefLabFormat As RenlevoControls.ButtonNC
+    Friend WithEvents TopRefLabFormat As RenlevoControls.ButtonNC
+    Friend WithEvents BottomRefLabFormat As RenlevoControls.ButtonNC
+
     'NOTE: The following procedure is required by the Windows Form Designer
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeDesignerComponent()
         Me._components = New System.ComponentModel.Container()
+        Me.LeftRefLabFormat = New RenlevoControls.ButtonNC()
+        Me.RightRefLabFormat = New RenlevoControls.ButtonNC()
+        Me.TopRefLabFormat = New RenlevoControls.ButtonNC()
+        Me.BottomRefLabFormat = New RenlevoControls.ButtonNC()
         Me.RectangleShape = New Microsoft.VisualBasic.PowerPacks.RectangleShape()
         Me.ButtonOrange = New RenlevoControls.ButtonOrange()
         Me.comboXCrossesYTop = New RenlevoControls.ComboBoxNC()
@@ -2630,6 +2639,10 @@ Partial Class HistogramFrm
         Me.ButtonOne = New RenlevoControls.ButtonNC()
         Me.CancelInteractiveCheckBox = New RenlevoControls.CheckBoxNC()
         Me.SuspendLayout()
+        Me.LeftRefLabFormat.Name = "LeftRefLabFormat"
+        Me.RightRefLabFormat.Name = "RightRefLabFormat"
+        Me.TopRefLabFormat.Name = "TopRefLabFormat"
+        Me.BottomRefLabFormat.Name = "BottomRefLabFormat"
         Me.ButtonOrange.Name = "ButtonOrange"
         Me.comboXCrossesYTop.Name = "comboXCrossesYTop"
         Me.panelNC47.Name = "panelNC47"
@@ -5491,6 +5504,10 @@ Partial Class HistogramFrm
         Me.Controls.Add(Me.ButtonOne)
         Me.Controls.Add(Me.CancelInteractiveCheckBox)
         Me.Controls.Add(Me.ButtonOrange)
+        Me.Controls.Add(Me.LeftRefLabFormat)
+        Me.Controls.Add(Me.RightRefLabFormat)
+        Me.Controls.Add(Me.TopRefLabFormat)
+        Me.Controls.Add(Me.BottomRefLabFormat)
         Me.Name = "HistogramFrm"
         Me.ResumeLayout(False)
     End Sub
