@@ -32,7 +32,7 @@ Partial Public NotInheritable Class GradientFrm
         Dim panel As System.Windows.Forms.FlowLayoutPanel = PlainDialogLayout.NewPanel(Me)
         If _gradient.Color IsNot Nothing Then
             For j As Integer = 1 To Math.Min(_gradient.N, _gradient.Color.GetUpperBound(0))
-                _swatches.Add(PlainDialogLayout.AddColorButton(panel, _gradient.Color(j)))
+                _swatches.Add(PlainDialogLayout.AddColorButton(panel, "Color(" & j & ")", _gradient.Color(j)))
             Next
         End If
         PlainDialogLayout.AddOkCancel(Me, panel, AddressOf Accept)

@@ -43,10 +43,14 @@ Friend Module PlainDialogLayout
         Return box
     End Function
 
-    ''' <summary>A swatch button showing color; a click lets the user pick another, kept as its BackColor.</summary>
-    Friend Function AddColorButton(ByVal panel As System.Windows.Forms.Control, ByVal color As System.Drawing.Color) As System.Windows.Forms.Button
+    ''' <summary>
+    ''' A swatch button showing color, named by the field it edits; a click lets the user pick
+    ''' another colour, kept as its BackColor.
+    ''' </summary>
+    Friend Function AddColorButton(ByVal panel As System.Windows.Forms.Control, ByVal fieldName As String, ByVal color As System.Drawing.Color) As System.Windows.Forms.Button
         Dim swatch As New System.Windows.Forms.Button()
-        swatch.Size = New System.Drawing.Size(120, 24)
+        swatch.Size = New System.Drawing.Size(160, 24)
+        swatch.Text = fieldName
         swatch.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         swatch.BackColor = System.Drawing.Color.FromArgb(255, color)
         AddHandler swatch.Click, AddressOf PickSwatchColor
