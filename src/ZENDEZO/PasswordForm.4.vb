@@ -90,7 +90,7 @@ Partial Public NotInheritable Class PasswordForm
         AddHandler Me.Menu_Help_PASSHomeHelp.Click, AddressOf Me.OnPassHomeHelpClick
 
         ' The file menu is shown only for the Test licence type.
-        Me.GetFileMenuItem().Visible = (GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test)
+        Me.FileMenuItem.Visible = (GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test)
 
         ' Purchase information and both video items are hidden when running without an installer.
         Me.Menu_Help_PurchaseInfo.Visible = Not GlobalSettings.CurrentProjectInfo.ExeWithoutInstaller

@@ -107,17 +107,17 @@ Partial Public NotInheritable Class PasswordForm
         RecentButton_AllProcs.Image = ImageFactory.ChangeBrightness(RecentButton_AllProcs.Image, 1, True)
         RecentButton_1.Image = ImageFactory.ChangeBrightness(RecentButton_1.Image, 1, True)
         RecentButton_2.Image = ImageFactory.ChangeBrightness(RecentButton_2.Image, 1, True)
-        AddHandler GetSaveButton.Click, AddressOf OnButtonClick
-        GetSaveButton.Image = ImageFactory.ChangeBrightness(GetSaveButton.Image, 1, True)
-        GetButtonSlot01.Visible = Not GlobalSettings.CurrentProjectInfo.TestingLanguage
-        GetButtonSlot01.Image = ImageFactory.ChangeBrightness(GetButtonSlot01.Image, 1, True)
-        GetExportButton.Image = ImageFactory.ChangeBrightness(GetExportButton.Image, 1, True)
-        AddHandler GetButtonSlot01.Click, AddressOf OnButtonClick
-        AddHandler GetExportButton.Click, AddressOf OnButtonClick
+        AddHandler SaveButton.Click, AddressOf OnButtonClick
+        SaveButton.Image = ImageFactory.ChangeBrightness(SaveButton.Image, 1, True)
+        ButtonSlot01.Visible = Not GlobalSettings.CurrentProjectInfo.TestingLanguage
+        ButtonSlot01.Image = ImageFactory.ChangeBrightness(ButtonSlot01.Image, 1, True)
+        ExportButton.Image = ImageFactory.ChangeBrightness(ExportButton.Image, 1, True)
+        AddHandler ButtonSlot01.Click, AddressOf OnButtonClick
+        AddHandler ExportButton.Click, AddressOf OnButtonClick
         RecentButton.Image = ImageFactory.ChangeBrightness(RecentButton.Image, 1, True)
         FavoritesButton.Image = ImageFactory.ChangeBrightness(FavoritesButton.Image, 1, True)
         CurrentButton.Image = ImageFactory.ChangeBrightness(CurrentButton.Image, 1, True)
-        GetOpenButton.Image = ImageFactory.ChangeBrightness(GetOpenButton.Image, 1, True)
+        OpenButton.Image = ImageFactory.ChangeBrightness(OpenButton.Image, 1, True)
         ImageFactory.InitPanelButtons(ToolPanel)
     End Sub
 
@@ -130,14 +130,14 @@ Partial Public NotInheritable Class PasswordForm
         Select Case BtnName
             Case OpenButton.Name
                 Menu_Window_Output.PerformClick()
-            Case GetSaveButton.Name
+            Case SaveButton.Name
                 Menu_Help_PASSHomeHelp.PerformClick()
             Case NewButton.Name
                 Menu_Window_Spreadsheet.PerformClick()
-            Case GetButtonSlot01.Name
+            Case ButtonSlot01.Name
                 Menu_Help_PurchaseInfo.PerformClick()
-            Case GetExportButton.Name
-                GetAboutMenuItem.PerformClick()
+            Case ExportButton.Name
+                AboutMenuItem.PerformClick()
             Case SaveButton.Name
                 Menu_Window_OutputGallery.PerformClick()
             Case RecentButton_AllProcs.Name
@@ -157,9 +157,9 @@ Partial Public NotInheritable Class PasswordForm
             Case RecentButton_4.Name
                 CollapseItem.PerformClick()
                 Dim X As Boolean = NavigationPanel.Focus()
-            Case GetPrintButton.Name
-                GetViewMenuItem.PerformClick()
-            Case GetNextButton.Name
+            Case PrintButton.Name
+                ViewMenuItem.PerformClick()
+            Case NextButton.Name
                 Menu_Help_Support.PerformClick()
         End Select
         ' Handlers such as NavigateToKey set the wait cursor, so it is put back to the arrow once
@@ -214,11 +214,11 @@ Partial Public NotInheritable Class PasswordForm
         AboutMenuItem.Checked = Show
         If Show Then
             ImageFactory.InitPanelButtons(ToolPanel)
-            GetOpenButton.Image = ImageFactory.ChangeBrightness(ImageResources.Panel_Collapse_Dark, 1, True)
+            OpenButton.Image = ImageFactory.ChangeBrightness(ImageResources.Panel_Collapse_Dark, 1, True)
         Else
-            GetOpenButton.Image = ImageFactory.ChangeBrightness(ImageResources.Panel_Expand_Dark, 1, True)
+            OpenButton.Image = ImageFactory.ChangeBrightness(ImageResources.Panel_Expand_Dark, 1, True)
         End If
-        ToolTipHelper.SetToolTip(GetHelpToolTip, GetOpenButton, If(Show, StringTable.ReadString(279826), StringTable.ReadString(279791)))
+        ToolTipHelper.SetToolTip(HelpToolTip, OpenButton, If(Show, StringTable.ReadString(279826), StringTable.ReadString(279791)))
     End Sub
 
 #End Region
@@ -374,7 +374,7 @@ Partial Public NotInheritable Class PasswordForm
         ' Resetting the step before the timer starts makes each navigation restart the timed
         ' layout sequence from its first step.
         _layoutStep = 0
-        GetTickTimer.Start()
+        TickTimer.Start()
         System.Windows.Forms.Cursor.Current = Cursors.Default
         ' For procedure keys this logs only the number, because the prefix has already been
         ' stripped.

@@ -66,10 +66,10 @@ Partial Public NotInheritable Class PasswordForm
         End If
 
         _isTreeExpanded = True
-        If GetActiveButton().Left > RateLabel.Right Then
+        If ActiveButton.Left > RateLabel.Right Then
             ' The active button is shown only when it lies right of RateLabel, so it cannot cover
             ' the label.
-            GetActiveButton().Visible = True
+            ActiveButton.Visible = True
         End If
     End Sub
 
@@ -199,7 +199,7 @@ Partial Public NotInheritable Class PasswordForm
 
     Private Sub OnMenuDropDownClosed(sender As Object, e As System.Windows.Forms.ToolStripDropDownClosedEventArgs)
         If _isDirty Then
-            Dim g As Boolean = TreeScrollButtonCats().Focus()
+            Dim g As Boolean = TreeScrollButtonCats.Focus()
             _isDirty = False
 
         End If
@@ -223,7 +223,7 @@ Partial Public NotInheritable Class PasswordForm
     End Sub
 
     Private Sub OnMenuFocus(sender As System.Object, e As EventArgs)
-        Dim g As Boolean = TreeScrollButtonCats().Focus()
+        Dim g As Boolean = TreeScrollButtonCats.Focus()
 
     End Sub
 
@@ -235,28 +235,28 @@ Partial Public NotInheritable Class PasswordForm
         Select Case _formState
 
             Case FormState.First
-                If TreeScrollButtonCats().Controls.Count > 0 Then
+                If TreeScrollButtonCats.Controls.Count > 0 Then
                     ' _zoomFactor holds the panel width from the last relayout, so buttons are
                     ' resized only when the width really changed.
-                    If TreeScrollButtonCats().Width <> _zoomFactor Then
+                    If TreeScrollButtonCats.Width <> _zoomFactor Then
                         ' Buttons are kept 30 scaled pixels narrower than the panel.
-                        GetBackButton().Width = TreeScrollButtonCats().Width - ImageFactory.ScaleValue(30)
+                        BackButton.Width = TreeScrollButtonCats.Width - ImageFactory.ScaleValue(30)
                         ' Suspending layout avoids a relayout for each resized button.
-                        TreeScrollButtonCats().SuspendLayout()
-                        For Each Button As Button In TreeScrollButtonCats().Controls
-                            Button.Width = GetBackButton().Width
+                        TreeScrollButtonCats.SuspendLayout()
+                        For Each Button As Button In TreeScrollButtonCats.Controls
+                            Button.Width = BackButton.Width
                             LayoutButtonContent(Button, _formState)
                         Next
 
-                        TreeScrollButtonCats().ResumeLayout()
-                        _zoomFactor = TreeScrollButtonCats().Width
-                        If TreeScrollButtonCats().HorizontalScroll.Visible Then
+                        TreeScrollButtonCats.ResumeLayout()
+                        _zoomFactor = TreeScrollButtonCats.Width
+                        If TreeScrollButtonCats.HorizontalScroll.Visible Then
                             ' When a horizontal bar appears, AutoScroll is switched off here and
                             ' back on by the timer tick (_layoutStep = 1).
-                            TreeScrollButtonCats().AutoScroll = False
+                            TreeScrollButtonCats.AutoScroll = False
                             _layoutStep = 1
 
-                            GetTickTimer().Start()
+                            TickTimer.Start()
 
                         End If
                     End If
@@ -265,9 +265,9 @@ Partial Public NotInheritable Class PasswordForm
             Case Else
                 ' Stopping before Start restarts the interval, so a burst of resizes yields a
                 ' single tick.
-                GetTickTimer().Stop()
+                TickTimer.Stop()
                 _layoutStep = 0
-                GetTickTimer().Start()
+                TickTimer.Start()
 
         End Select
 
@@ -276,44 +276,44 @@ Partial Public NotInheritable Class PasswordForm
     Private Sub OnScrollTimerTick(sender As Object, e As EventArgs)
 
         ' Stopping first makes each tick run only once per Start.
-        GetTickTimer().Stop()
+        TickTimer.Stop()
 
         Select Case _formState
             Case FormState.First
                 If _layoutStep = 1 Then
-                    TreeScrollButtonCats().AutoScroll = True
+                    TreeScrollButtonCats.AutoScroll = True
                 End If
 
 
             Case FormState.Second
-                If TreeScrollButtonCats().Controls.Count > 200 Then
-                    TreeScrollButtonCats().ScrollControlIntoView(TreeScrollButtonCats().Controls(TreeScrollButtonCats().Controls.Count - 1))
-                    TreeScrollButtonCats().PerformLayout()
+                If TreeScrollButtonCats.Controls.Count > 200 Then
+                    TreeScrollButtonCats.ScrollControlIntoView(TreeScrollButtonCats.Controls(TreeScrollButtonCats.Controls.Count - 1))
+                    TreeScrollButtonCats.PerformLayout()
                 End If
                 ' Thresholds are not exclusive. With 450 controls both blocks run, forcing layout
                 ' of the whole list in steps.
-                If TreeScrollButtonCats().Controls.Count > 400 Then
-                    TreeScrollButtonCats().ScrollControlIntoView(TreeScrollButtonCats().Controls(TreeScrollButtonCats().Controls.Count - 1))
-                    TreeScrollButtonCats().PerformLayout()
+                If TreeScrollButtonCats.Controls.Count > 400 Then
+                    TreeScrollButtonCats.ScrollControlIntoView(TreeScrollButtonCats.Controls(TreeScrollButtonCats.Controls.Count - 1))
+                    TreeScrollButtonCats.PerformLayout()
                 End If
 
 
             Case FormState.Third
-                If TreeScrollButtonCats().Controls.Count > 100 Then
-                    TreeScrollButtonCats().ScrollControlIntoView(TreeScrollButtonCats().Controls(TreeScrollButtonCats().Controls.Count - 1))
-                    TreeScrollButtonCats().PerformLayout()
+                If TreeScrollButtonCats.Controls.Count > 100 Then
+                    TreeScrollButtonCats.ScrollControlIntoView(TreeScrollButtonCats.Controls(TreeScrollButtonCats.Controls.Count - 1))
+                    TreeScrollButtonCats.PerformLayout()
                 End If
-                If TreeScrollButtonCats().Controls.Count > 200 Then
-                    TreeScrollButtonCats().ScrollControlIntoView(TreeScrollButtonCats().Controls(TreeScrollButtonCats().Controls.Count - 1))
-                    TreeScrollButtonCats().PerformLayout()
+                If TreeScrollButtonCats.Controls.Count > 200 Then
+                    TreeScrollButtonCats.ScrollControlIntoView(TreeScrollButtonCats.Controls(TreeScrollButtonCats.Controls.Count - 1))
+                    TreeScrollButtonCats.PerformLayout()
                 End If
-                If TreeScrollButtonCats().Controls.Count > 300 Then
-                    TreeScrollButtonCats().ScrollControlIntoView(TreeScrollButtonCats().Controls(TreeScrollButtonCats().Controls.Count - 1))
-                    TreeScrollButtonCats().PerformLayout()
+                If TreeScrollButtonCats.Controls.Count > 300 Then
+                    TreeScrollButtonCats.ScrollControlIntoView(TreeScrollButtonCats.Controls(TreeScrollButtonCats.Controls.Count - 1))
+                    TreeScrollButtonCats.PerformLayout()
                 End If
-                If TreeScrollButtonCats().Controls.Count > 400 Then
-                    TreeScrollButtonCats().ScrollControlIntoView(TreeScrollButtonCats().Controls(TreeScrollButtonCats().Controls.Count - 1))
-                    TreeScrollButtonCats().PerformLayout()
+                If TreeScrollButtonCats.Controls.Count > 400 Then
+                    TreeScrollButtonCats.ScrollControlIntoView(TreeScrollButtonCats.Controls(TreeScrollButtonCats.Controls.Count - 1))
+                    TreeScrollButtonCats.PerformLayout()
                 End If
 
         End Select
@@ -323,7 +323,7 @@ Partial Public NotInheritable Class PasswordForm
         ' _layoutStep stays 1 and the position is kept.
         If _layoutStep = 0 Then
 
-            If TreeScrollButtonCats().Controls.Count > 0 Then TreeScrollButtonCats().ScrollControlIntoView(TreeScrollButtonCats().Controls(0))
+            If TreeScrollButtonCats.Controls.Count > 0 Then TreeScrollButtonCats.ScrollControlIntoView(TreeScrollButtonCats.Controls(0))
 
         End If
 
@@ -334,7 +334,7 @@ Partial Public NotInheritable Class PasswordForm
         If _isRecentVisible Then Exit Sub
         _isRecentVisible = True
 
-        Dim g As Boolean = TreeScrollButtonCats().Focus()
+        Dim g As Boolean = TreeScrollButtonCats.Focus()
 
         ' Tag holds the procedure number set in AddCategoryButton.
         _selectedWindowIndex = CType(CType(sender, Button).Tag, Int32)
@@ -369,21 +369,21 @@ Partial Public NotInheritable Class PasswordForm
             .ContextMenuStrip = ProcLV.ContextMenuStrip
 
             ApplyButtonStyle(newButton, _formState)
-            TreeScrollButtonCats().Controls.Add(newButton)
+            TreeScrollButtonCats.Controls.Add(newButton)
             AddHandler .Click, AddressOf Me.OnCategoryButtonClick
             AddHandler .MouseDown, AddressOf Me.OnCategoryButtonMouseDown
         End With
         ' RateLabel is only rewritten after LoadProcedure's button loop, so during that loop this
         ' test sees the label text from before the current call.
         If InStr(RateLabel.Text, StringTable.ReadString(302266)) Then
-            Dim b As ToolTipNC = GetHelpToolTip()
+            Dim b As ToolTipNC = HelpToolTip
             Call ToolTipHelper.ApplyToolTip(b, newButton, StringTable.ReadString(306237))
-            SetHelpToolTip(b)
+            HelpToolTip = b
 
         Else
-            Dim b As ToolTipNC = GetHelpToolTip()
+            Dim b As ToolTipNC = HelpToolTip
             Call ToolTipHelper.ApplyToolTip(b, newButton, StringTable.ReadString(306427))
-            SetHelpToolTip(b)
+            HelpToolTip = b
 
         End If
 
@@ -397,21 +397,21 @@ Partial Public NotInheritable Class PasswordForm
 
     Private Sub ResetPanelLayout()
 
-        TreeScrollButtonCats().Controls.Clear()
-        GetActiveButton().Visible = False
+        TreeScrollButtonCats.Controls.Clear()
+        ActiveButton.Visible = False
         _isTreeExpanded = False
         Select Case _formState
 
             Case FormState.First
                 ' First mode is one top-down column; Second and Third wrap left to right.
-                TreeScrollButtonCats().WrapContents = False
-                TreeScrollButtonCats().FlowDirection = System.Windows.Forms.FlowDirection.TopDown
+                TreeScrollButtonCats.WrapContents = False
+                TreeScrollButtonCats.FlowDirection = System.Windows.Forms.FlowDirection.TopDown
             Case FormState.Second
-                TreeScrollButtonCats().WrapContents = True
-                TreeScrollButtonCats().FlowDirection = System.Windows.Forms.FlowDirection.LeftToRight
+                TreeScrollButtonCats.WrapContents = True
+                TreeScrollButtonCats.FlowDirection = System.Windows.Forms.FlowDirection.LeftToRight
             Case FormState.Third
-                TreeScrollButtonCats().WrapContents = True
-                TreeScrollButtonCats().FlowDirection = System.Windows.Forms.FlowDirection.LeftToRight
+                TreeScrollButtonCats.WrapContents = True
+                TreeScrollButtonCats.FlowDirection = System.Windows.Forms.FlowDirection.LeftToRight
 
 
         End Select

@@ -7,7 +7,6 @@ Partial Public NotInheritable Class PasswordForm
     ''' holds. Assigning another control moves those handlers to it and unhooks the old one. Setting
     ''' the field to Nothing detaches them, so events from that control stop reaching this form.
     ''' </summary>
-    Friend WithEvents _helpVideosNavigatorMenu As ToolStripMenuItem
     Friend WithEvents _helpVideosGettingStartedMenu As ToolStripMenuItem
     Friend WithEvents _separator49 As ToolStripSeparator
     Friend WithEvents _helpVideosAllMenu As ToolStripMenuItem
@@ -18,16 +17,12 @@ Partial Public NotInheritable Class PasswordForm
     ''' </summary>
 
     Friend WithEvents _purchaseButton As RenlevoControls.ButtonOrange
-    Friend WithEvents _labelNc3 As RenlevoControls.LabelNC
     Friend WithEvents _searchButtonPanel As RenlevoControls.PanelNC
     ''' <summary>
     ''' The timer is also declared WithEvents, so its handlers follow whichever instance is assigned
     ''' here. Replacing the instance without stopping the old one leaves the old one running, but
     ''' its events are no longer handled by this form.
     ''' </summary>
-    Friend WithEvents _layoutTimer As Timer
-    Friend WithEvents _panelNc222 As RenlevoControls.PanelNC
-    Friend WithEvents _panelNc1 As RenlevoControls.PanelNC
     Friend WithEvents _separator71 As ToolStripSeparator
     Friend WithEvents _survParmConvToolMenuItem As ToolStripMenuItem
     Friend WithEvents _boxCoxTransformationMenu As ToolStripMenuItem
