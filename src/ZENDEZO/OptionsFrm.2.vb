@@ -26,14 +26,14 @@ Partial Public NotInheritable Class OptionsFrm
 
         ' Restores the saved window info before the size is set below. 830 by 815 is the layout
         ' size, scaled on the next two lines.
-        ImageFactory.SetWinInfo(Me, 830, 815, 830, 815, TabControl.SelectedIndex, CStr(0))
+        ImageFactory.SetWinInfo(Me, 830, 815, 830, 815, TabControlNC1.SelectedIndex, CStr(0))
 
         Me.Width = ImageFactory.ScaleWidth(830)
         Me.Height = ImageFactory.[Get](815)
 
         ' When IsUpdateChecked is set, the first tab is shown instead of the restored tab.
         If GlobalSettings.IsUpdateChecked Then
-            TabControl.SelectedIndex = 0
+            TabControlNC1.SelectedIndex = 0
         End If
 
         If GlobalSettings.CurrentUserInfo.IsHighDpi Then
@@ -51,7 +51,7 @@ Partial Public NotInheritable Class OptionsFrm
 
 
     Private Sub HandleFormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ImageFactory.SaveWinInfo(Me, CStr(TabControl.SelectedIndex))
+        ImageFactory.SaveWinInfo(Me, CStr(TabControlNC1.SelectedIndex))
         _isUpdateAvailable = False
 
         ' The form is hidden first, so it is no longer visible while the settings are saved.

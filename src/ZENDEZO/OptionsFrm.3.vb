@@ -22,50 +22,50 @@ Partial Public NotInheritable Class OptionsFrm
         ' during loading never reach this handler's copy step. An unmatched control name is
         ' ignored.
         Dim controlName As String = CType(sender, SpinBoxNC).Name
-        If controlName = GetSpinBox5().Name Then
-            _autoSaveFrequency = CInt(GetSpinBox5().Value)
-        ElseIf controlName = GetSpinBox4().Name Then
-            _reportFontSize = CInt(GetSpinBox4().Value)
+        If controlName = SpinBox5.Name Then
+            _autoSaveFrequency = CInt(SpinBox5.Value)
+        ElseIf controlName = SpinBox4.Name Then
+            _reportFontSize = CInt(SpinBox4.Value)
 
-        ElseIf controlName = GetSpinBox3().Name Then
-            _azeroIndex = CInt(GetSpinBox3().Value)
+        ElseIf controlName = SpinBox3.Name Then
+            _azeroIndex = CInt(SpinBox3.Value)
             ' The caption follows the spin box, so it is rebuilt on every change rather than only
             ' at load.
-            get_Label02().Text = StringTable.ReadString(243395) & FormatScale(_azeroIndex)
+            Label02.Text = StringTable.ReadString(243395) & FormatScale(_azeroIndex)
 
-        ElseIf controlName = get_SpinBox02().Name Then
-            _pcaAzeroIndex = CInt(get_SpinBox02().Value)
-            get_Label11().Text = StringTable.ReadString(243395) & FormatScale(_pcaAzeroIndex)
+        ElseIf controlName = SpinBox02.Name Then
+            _pcaAzeroIndex = CInt(SpinBox02.Value)
+            Label11.Text = StringTable.ReadString(243395) & FormatScale(_pcaAzeroIndex)
 
-        ElseIf controlName = GetSpinBox1().Name Then
-            _maxPoissonN = CInt(GetSpinBox1().Value)
-            get_Label03().Text = StringTable.ReadString(243395) & FormatScale(_maxPoissonN)
+        ElseIf controlName = SpinBox1.Name Then
+            _maxPoissonN = CInt(SpinBox1.Value)
+            Label03.Text = StringTable.ReadString(243395) & FormatScale(_maxPoissonN)
 
-        ElseIf controlName = GetSpinBox2().Name Then
-            _azeroValue = CDbl(GetSpinBox2().Value)
-        ElseIf controlName = get_SpinBox05().Name Then
-            _doubleValue2 = CDbl(get_SpinBox05().Value)
-        ElseIf controlName = get_SpinBox04().Name Then
-            _doubleValue3 = CDbl(get_SpinBox04().Value)
-        ElseIf controlName = get_SpinBox03().Name Then
-            _doubleValue4 = CDbl(get_SpinBox03().Value)
-        ElseIf controlName = get_SpinBox06().Name Then
-            _spinValue6 = CInt(get_SpinBox06().Value)
+        ElseIf controlName = SpinBox2.Name Then
+            _azeroValue = CDbl(SpinBox2.Value)
+        ElseIf controlName = SpinBox05.Name Then
+            _doubleValue2 = CDbl(SpinBox05.Value)
+        ElseIf controlName = SpinBox04.Name Then
+            _doubleValue3 = CDbl(SpinBox04.Value)
+        ElseIf controlName = SpinBox03.Name Then
+            _doubleValue4 = CDbl(SpinBox03.Value)
+        ElseIf controlName = SpinBox06.Name Then
+            _spinValue6 = CInt(SpinBox06.Value)
 
-        ElseIf controlName = get_SpinBox01().Name Then
-            _floatValue1 = CSng(get_SpinBox01().Value)
-        ElseIf controlName = GetSpinBox22().Name Then
-            _defaultDecimals = Convert.ToInt32(GetSpinBox22().Value)
+        ElseIf controlName = SpinBox01.Name Then
+            _floatValue1 = CSng(SpinBox01.Value)
+        ElseIf controlName = SpinBox22.Name Then
+            _defaultDecimals = Convert.ToInt32(SpinBox22.Value)
 
 
-        ElseIf controlName = GetSpinBox12().Name Then
-            _maxFontSize = Convert.ToInt32(GetSpinBox12().Value)
-        ElseIf controlName = GetSpinBox32().Name Then
-            _installDirectoryIndex = Convert.ToInt32(GetSpinBox32().Value)
-        ElseIf controlName = GetSpinBox42().Name Then
-            _footnoteFontSize = Convert.ToInt32(GetSpinBox42().Value)
-        ElseIf controlName = GetSecondarySpinBox().Name Then
-            _spinValue11 = Convert.ToInt32(GetSecondarySpinBox().Value)
+        ElseIf controlName = SpinBox12.Name Then
+            _maxFontSize = Convert.ToInt32(SpinBox12.Value)
+        ElseIf controlName = SpinBox32.Name Then
+            _installDirectoryIndex = Convert.ToInt32(SpinBox32.Value)
+        ElseIf controlName = SpinBox42.Name Then
+            _footnoteFontSize = Convert.ToInt32(SpinBox42.Value)
+        ElseIf controlName = SecondarySpinBox.Name Then
+            _spinValue11 = Convert.ToInt32(SecondarySpinBox.Value)
         End If
     End Sub
 
@@ -209,26 +209,26 @@ Partial Public NotInheritable Class OptionsFrm
         Dim index As Integer = button.SelectedIndex + 1
         Dim controlName As String = CType(button, SplitButton).Name
         Dim m As Button
-        If controlName = GetSplitButton4().Name Then
-            m = GetSplitButton4()
+        If controlName = SplitButton4.Name Then
+            m = SplitButton4
             PlotRenderer3.RenderColorButton(index, m, _pageTitleColor)
-            SetSplitButton4(CType(m, SplitButton))
-        ElseIf controlName = GetSplitButton1().Name Then
-            m = GetSplitButton1()
+            SplitButton4 = CType(m, SplitButton)
+        ElseIf controlName = SplitButton1.Name Then
+            m = SplitButton1
             PlotRenderer3.RenderColorButton(index, m, _pageHeaderColor)
-            SetSplitButton1(CType(m, SplitButton))
-        ElseIf controlName = GetSplitButton().Name Then
-            m = GetSplitButton()
+            SplitButton1 = CType(m, SplitButton)
+        ElseIf controlName = SplitButton.Name Then
+            m = SplitButton
             PlotRenderer3.RenderColorButton(index, m, _tableTextColor)
-            SetSplitButton(CType(m, SplitButton))
-        ElseIf controlName = GetSplitButton3().Name Then
-            m = GetSplitButton3()
+            SplitButton = CType(m, SplitButton)
+        ElseIf controlName = SplitButton3.Name Then
+            m = SplitButton3
             PlotRenderer3.RenderColorButton(index, m, _tableLineColor)
-            SetSplitButton3(CType(m, SplitButton))
-        ElseIf controlName = GetSplitButton2().Name Then
-            m = GetSplitButton2()
+            SplitButton3 = CType(m, SplitButton)
+        ElseIf controlName = SplitButton2.Name Then
+            m = SplitButton2
             PlotRenderer3.RenderColorButton(index, m, _tableTitleColor)
-            SetSplitButton2(CType(m, SplitButton))
+            SplitButton2 = CType(m, SplitButton)
         End If
     End Sub
 
@@ -236,26 +236,26 @@ Partial Public NotInheritable Class OptionsFrm
         Dim button As SplitButton = CType(sender, SplitButton)
         Dim controlName As String = CType(button, SplitButton).Name
         Dim m As Button
-        If controlName = GetSplitButton4().Name Then
-            m = GetSplitButton4()
+        If controlName = SplitButton4.Name Then
+            m = SplitButton4
             PlotRenderer3.EditColor(m, _pageTitleColor, 0)
-            SetSplitButton4(CType(m, SplitButton))
-        ElseIf controlName = GetSplitButton1().Name Then
-            m = GetSplitButton1()
+            SplitButton4 = CType(m, SplitButton)
+        ElseIf controlName = SplitButton1.Name Then
+            m = SplitButton1
             PlotRenderer3.EditColor(m, _pageHeaderColor, 0)
-            SetSplitButton1(CType(m, SplitButton))
-        ElseIf controlName = GetSplitButton().Name Then
-            m = GetSplitButton()
+            SplitButton1 = CType(m, SplitButton)
+        ElseIf controlName = SplitButton.Name Then
+            m = SplitButton
             PlotRenderer3.EditColor(m, _tableTextColor, 0)
-            SetSplitButton(CType(m, SplitButton))
-        ElseIf controlName = GetSplitButton3().Name Then
-            m = GetSplitButton3()
+            SplitButton = CType(m, SplitButton)
+        ElseIf controlName = SplitButton3.Name Then
+            m = SplitButton3
             PlotRenderer3.EditColor(m, _tableLineColor, 0)
-            SetSplitButton3(CType(m, SplitButton))
-        ElseIf controlName = GetSplitButton2().Name Then
-            m = GetSplitButton2()
+            SplitButton3 = CType(m, SplitButton)
+        ElseIf controlName = SplitButton2.Name Then
+            m = SplitButton2
             PlotRenderer3.EditColor(m, _tableTitleColor, 0)
-            SetSplitButton2(CType(m, SplitButton))
+            SplitButton2 = CType(m, SplitButton)
         End If
     End Sub
 
@@ -267,8 +267,8 @@ Partial Public NotInheritable Class OptionsFrm
     Private Sub UpdateEnabledState()
         ' Label 9 and split button 3 are enabled only while the first item of combo 6 is selected.
         ' The button copies the label's state, so the two always match.
-        GetLabel9().Enabled = GetComboBox6().SelectedIndex = 0
-        GetSplitButton3().Enabled = GetLabel9().Enabled
+        Label9.Enabled = ComboBox6.SelectedIndex = 0
+        SplitButton3.Enabled = Label9.Enabled
     End Sub
 
 End Class

@@ -72,7 +72,7 @@ Namespace ZENDEZO
             AutoReportModule.ApplySectionState(0)
             ' The font name is taken from the combo box's current text with surrounding spaces
             ' removed, not from a stored field.
-            _fontName = Trim(CType(GetComboBox7(), System.Windows.Forms.ComboBox).Text)
+            _fontName = Trim(CType(ComboBox7, System.Windows.Forms.ComboBox).Text)
             ChartHelpers.ApplyFontToLine(_fontName, _footnoteFontSize, GlobalSettings.LastImportedPath, GlobalSettings.CurrentTextLine)
             GlobalSettings.TextLineIndex = _spinValue11
             GlobalSettings.ActiveFontIndex = _spinValue6
