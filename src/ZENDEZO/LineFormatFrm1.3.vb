@@ -12,81 +12,81 @@ Partial Public NotInheritable Class LineFormatFrm1
         ' When end extensions are off, the NC11 panel is hidden and both the multiple-line panel
         ' and the form shrink by its height, so no blank band is left.
         If (LineAddEnds.Active = 0) Then
-            GetPanelNC11().Visible = False
-            GetPanelMultipleLineFormat().Height -= GetPanelNC11().Height
-            Me.Height -= GetPanelNC11().Height
+            PanelNC11.Visible = False
+            PanelMultipleLineFormat.Height -= PanelNC11.Height
+            Me.Height -= PanelNC11.Height
         Else
-            GetPanelNC11().Visible = True
+            PanelNC11.Visible = True
         End If
-        GetPanelSingleStyleWGroupFills().Visible = False
-        GetPanelSingleLineFormat().Visible = False
-        GetPanelMultipleLineFormat().Visible = False
+        PanelSingleStyleWGroupFills.Visible = False
+        PanelSingleLineFormat.Visible = False
+        PanelMultipleLineFormat.Visible = False
         If Not AllowEditOnly Then
             ' This runs before the Select below, so a Group source whose radio is about to be
             ' hidden still gets a visible panel, the single-line one.
             If LineGroups.FormatSource = Enums._ObjectFormatSource.Group Then LineGroups.FormatSource = Enums._ObjectFormatSource.SingleBase
-            GetRadioSingleStyleWGroupFills().Visible = False
+            RadioSingleStyleWGroupFills.Visible = False
             ' Order matters: the multiple radio takes the single radio's old Top before the single
             ' radio moves up into the hidden group radio's slot.
-            GetRadioMultipleLines().Top = GetRadioSingleLine().Top
-            GetRadioSingleLine().Top = GetRadioSingleStyleWGroupFills().Top
+            RadioMultipleLines.Top = RadioSingleLine.Top
+            RadioSingleLine.Top = RadioSingleStyleWGroupFills.Top
         End If
         ' Simple mode always shows the single-line panel, whatever FormatSource holds.
         If Not IsSimpleMode Then
             Select Case LineGroups.FormatSource
                 Case Enums._ObjectFormatSource.Group
-                    GetPanelSingleStyleWGroupFills().Visible = True
-                    GetRadioSingleStyleWGroupFills().Checked = True
+                    PanelSingleStyleWGroupFills.Visible = True
+                    RadioSingleStyleWGroupFills.Checked = True
                 Case Enums._ObjectFormatSource.SingleBase
-                    GetPanelSingleLineFormat().Visible = True
-                    GetRadioSingleLine().Checked = True
+                    PanelSingleLineFormat.Visible = True
+                    RadioSingleLine.Checked = True
                 Case Enums._ObjectFormatSource.Multiple
-                    GetPanelMultipleLineFormat().Visible = True
-                    GetRadioMultipleLines().Checked = True
+                    PanelMultipleLineFormat.Visible = True
+                    RadioMultipleLines.Checked = True
             End Select
         Else
-            GetPanelSingleLineFormat().Visible = True
-            GetRadioSingleLine().Checked = True
+            PanelSingleLineFormat.Visible = True
+            RadioSingleLine.Checked = True
         End If
-        GetRadioSingleStyleWGroupFills().Text = StringTable.ReadString(240619) & ButtonSuffix
+        RadioSingleStyleWGroupFills.Text = StringTable.ReadString(240619) & ButtonSuffix
         RefreshTimer.Interval = 10
         RefreshTimer.Enabled = True
         ' On the first load the ValueChanged handlers are attached only further down, so setting
         ' these values does not raise OnAddValueChanged.
-        GetSpinAddStart().Value = CDec(LineAddEnds.AddToStart)
-        GetSpinAddEnd().Value = CDec(LineAddEnds.AddToEnd)
+        SpinAddStart.Value = CDec(LineAddEnds.AddToStart)
+        SpinAddEnd.Value = CDec(LineAddEnds.AddToEnd)
         If IsSimpleMode Then
-            GetButtonCopyToDefaults().Visible = False
-            GetMenuFile().Visible = False
-            GetPanelNC12().Visible = False
+            ButtonCopyToDefaults.Visible = False
+            MenuFile.Visible = False
+            PanelNC12.Visible = False
             HeadingUnderlineControl.LabelText = StringTable.ReadString(240690)
-            GetSplitContainer1().SplitterDistance = ImageFactory.ScaleToDpi(350)
+            SplitContainer1.SplitterDistance = ImageFactory.ScaleToDpi(350)
             Me.Width = ImageFactory.ScaleToDpi(550)
         End If
         ' Handlers are attached only once, because _isLoaded is set at the end of the first load.
         ' A later Load event must not subscribe them a second time.
         If Not _isLoaded Then
-            AddHandler GetMenuResetLinesDefaults().Click, AddressOf OnToolbarButtonClick
-            AddHandler GetMenuLoadLines().Click, AddressOf OnToolbarButtonClick
-            AddHandler GetMenuSaveLines().Click, AddressOf OnToolbarButtonClick
-            AddHandler GetMenuLoadFills().Click, AddressOf OnToolbarButtonClick
-            AddHandler GetMenuLoadFactory().Click, AddressOf OnToolbarButtonClick
-            AddHandler GetMenuSaveFills().Click, AddressOf OnToolbarButtonClick
+            AddHandler MenuResetLinesDefaults.Click, AddressOf OnToolbarButtonClick
+            AddHandler MenuLoadLines.Click, AddressOf OnToolbarButtonClick
+            AddHandler MenuSaveLines.Click, AddressOf OnToolbarButtonClick
+            AddHandler MenuLoadFills.Click, AddressOf OnToolbarButtonClick
+            AddHandler MenuLoadFactory.Click, AddressOf OnToolbarButtonClick
+            AddHandler MenuSaveFills.Click, AddressOf OnToolbarButtonClick
 
-            AddHandler GetRadioSingleLine().CheckedChanged, AddressOf OnFormatSourceChanged
-            AddHandler GetRadioMultipleLines().CheckedChanged, AddressOf OnFormatSourceChanged
-            AddHandler GetRadioSingleStyleWGroupFills().CheckedChanged, AddressOf OnFormatSourceChanged
+            AddHandler RadioSingleLine.CheckedChanged, AddressOf OnFormatSourceChanged
+            AddHandler RadioMultipleLines.CheckedChanged, AddressOf OnFormatSourceChanged
+            AddHandler RadioSingleStyleWGroupFills.CheckedChanged, AddressOf OnFormatSourceChanged
 
-            AddHandler GetSpinAddStart().ValueChanged, AddressOf OnAddValueChanged
-            AddHandler GetSpinAddEnd().ValueChanged, AddressOf OnAddValueChanged
+            AddHandler SpinAddStart.ValueChanged, AddressOf OnAddValueChanged
+            AddHandler SpinAddEnd.ValueChanged, AddressOf OnAddValueChanged
             StyleMapper.AttachHoverHandlers(Me, StyleMapper.ControlPosition.Primary)
 
             ' The designer splitter distance is DPI-scaled once and kept as both the initial and
             ' the saved distance.
-            InitialSplitterDistance = ImageFactory.ScaleToDpi(GetSplitContainer1().SplitterDistance)
+            InitialSplitterDistance = ImageFactory.ScaleToDpi(SplitContainer1.SplitterDistance)
             SavedSplitterDistance = InitialSplitterDistance
-            GetSplitContainer1().SplitterDistance = InitialSplitterDistance
-            GetSplitContainer1().IsSplitterFixed = False
+            SplitContainer1.SplitterDistance = InitialSplitterDistance
+            SplitContainer1.IsSplitterFixed = False
         End If
         ' This runs on every load. The toolbar handler indexes SplitButtons from 0 to
         ' DefaultStartIndex.
@@ -111,7 +111,7 @@ Partial Public NotInheritable Class LineFormatFrm1
         ' Dispatch is by menu item Name. The sender must be a ToolStripMenuItem, or DirectCast
         ' throws.
         Select Case DirectCast(d, ToolStripMenuItem).Name
-            Case GetMenuResetLinesDefaults().Name
+            Case MenuResetLinesDefaults.Name
                 ' The loop covers 0 to DefaultEndIndex inclusive, but previews are redrawn only
                 ' for groups up to DefaultStartIndex. After the loop Grp is left at
                 ' DefaultEndIndex.
@@ -125,7 +125,7 @@ Partial Public NotInheritable Class LineFormatFrm1
                     If fg <= GlobalSettings.DefaultStartIndex Then AxisHelper.DrawLinePreview(LineGroups, SplitButtons(fg))
                 Next
                 RefreshView()
-            Case GetMenuLoadLines().Name
+            Case MenuLoadLines.Name
                 fFile = New OpenFileDialog
                 With fFile
                     If UseAlternateMode Then
@@ -155,7 +155,7 @@ Partial Public NotInheritable Class LineFormatFrm1
                         RefreshView()
                     End If
                 End With
-            Case GetMenuSaveLines().Name
+            Case MenuSaveLines.Name
                 fFileS = New SaveFileDialog
                 With fFileS
                     If UseAlternateMode Then
@@ -189,7 +189,7 @@ Partial Public NotInheritable Class LineFormatFrm1
                         End Using
                     End If
                 End With
-            Case GetMenuLoadFills().Name
+            Case MenuLoadFills.Name
                 Dim fRow As Integer
                 Dim fFills As FillList
                 fFile = New OpenFileDialog
@@ -218,7 +218,7 @@ Partial Public NotInheritable Class LineFormatFrm1
                         End Using
                     End If
                 End With
-            Case GetMenuLoadFactory().Name
+            Case MenuLoadFactory.Name
                 ' The factory set is built in a local Alignment, so GlobalSettings is left
                 ' unchanged. Alternate mode uses ResetLines, and the other mode uses
                 ' ResetLinesFilled.
@@ -229,7 +229,7 @@ Partial Public NotInheritable Class LineFormatFrm1
                     If fg <= GlobalSettings.DefaultStartIndex Then AxisHelper.DrawLinePreview(LineGroups, SplitButtons(fg))
                 Next
                 RefreshView()
-            Case GetMenuSaveFills().Name
+            Case MenuSaveFills.Name
                 fFileS = New SaveFileDialog
                 With fFileS
                     If UseAlternateMode Then

@@ -25,18 +25,18 @@ Partial Public NotInheritable Class LineFormatFrm1
             If C.Checked Then
                 ' All three panels are hidden first, so exactly one is visible when the Select
                 ' ends.
-                GetPanelSingleLineFormat().Visible = False
-                GetPanelMultipleLineFormat().Visible = False
-                GetPanelSingleStyleWGroupFills().Visible = False
+                PanelSingleLineFormat.Visible = False
+                PanelMultipleLineFormat.Visible = False
+                PanelSingleStyleWGroupFills.Visible = False
                 Select Case C.Name
-                    Case GetRadioSingleLine().Name
-                        GetPanelSingleLineFormat().Visible = True
+                    Case RadioSingleLine.Name
+                        PanelSingleLineFormat.Visible = True
                         LineGroups.FormatSource = Enums._ObjectFormatSource.SingleBase
-                    Case GetRadioMultipleLines().Name
-                        GetPanelMultipleLineFormat().Visible = True
+                    Case RadioMultipleLines.Name
+                        PanelMultipleLineFormat.Visible = True
                         LineGroups.FormatSource = Enums._ObjectFormatSource.Multiple
-                    Case GetRadioSingleStyleWGroupFills().Name
-                        GetPanelSingleStyleWGroupFills().Visible = True
+                    Case RadioSingleStyleWGroupFills.Name
+                        PanelSingleStyleWGroupFills.Visible = True
                         LineGroups.FormatSource = Enums._ObjectFormatSource.Group
                 End Select
                 RefreshView()
@@ -158,10 +158,10 @@ Partial Public NotInheritable Class LineFormatFrm1
 
 	Private Sub OnFormResized(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
 
-        Dim container As Windows.Forms.SplitContainer = GetSplitContainer1()
+        Dim container As Windows.Forms.SplitContainer = SplitContainer1
         ' The container is changed by reference and then written back through the setter.
         Call Reporting.ChartHelpers.SetSplitPanelCollapse(SavedSplitterDistance, container)
-        SetSplitContainer1(container)
+        SplitContainer1 = container
 
 	End Sub
 
@@ -196,14 +196,14 @@ Partial Public NotInheritable Class LineFormatFrm1
 
 		If _isLoaded Then
             Select Case CType(sender, RenlevoControls.SpinBoxNC).Name
-                Case GetSpinAddStart().Name
+                Case SpinAddStart.Name
                     ' Setting this to 1 before RefreshView sends LineAddEnds to the view instead
                     ' of LineGroups; RefreshView then clears it again.
                     _currentIndex = 1
-                    LineAddEnds.AddToStart = CInt(GetSpinAddStart().Value)
-                Case GetSpinAddEnd().Name
+                    LineAddEnds.AddToStart = CInt(SpinAddStart.Value)
+                Case SpinAddEnd.Name
                     _currentIndex = 1
-                    LineAddEnds.AddToEnd = CInt(GetSpinAddEnd().Value)
+                    LineAddEnds.AddToEnd = CInt(SpinAddEnd.Value)
             End Select
             RefreshView()
 		End If
@@ -214,15 +214,15 @@ Partial Public NotInheritable Class LineFormatFrm1
 
 		If _isLoaded Then
             ' The splitter may be moved to shrink the panel but never past its starting distance.
-            If GetSplitContainer1().SplitterDistance > InitialSplitterDistance Then
-                GetSplitContainer1().SplitterDistance = InitialSplitterDistance
+            If SplitContainer1.SplitterDistance > InitialSplitterDistance Then
+                SplitContainer1.SplitterDistance = InitialSplitterDistance
             End If
             ' OnFormResized reads this saved distance to apply the collapse state again after a
             ' resize.
-            SavedSplitterDistance = GetSplitContainer1().SplitterDistance
-            Dim container As Windows.Forms.SplitContainer = GetSplitContainer1()
+            SavedSplitterDistance = SplitContainer1.SplitterDistance
+            Dim container As Windows.Forms.SplitContainer = SplitContainer1
             Call Reporting.ChartHelpers.SetSplitPanelCollapse(SavedSplitterDistance, container)
-            SetSplitContainer1(container)
+            SplitContainer1 = container
 		End If
 
 	End Sub
@@ -234,114 +234,114 @@ Partial Public NotInheritable Class LineFormatFrm1
 		ReDim SplitButtons(Reporting.GlobalSettings.DefaultEndIndex)
 		' The position in this array is the group number that RefreshAllGroups previews on each
 		' button.
-		SplitButtons(0) = get_SplitButton01()
-		SplitButtons(1) = get_SplitButton02()
-		SplitButtons(2) = get_SplitButton15()
-		SplitButtons(3) = get_SplitButton28()
-		SplitButtons(4) = get_SplitButton26()
-		SplitButtons(5) = get_SplitButton14()
-		SplitButtons(6) = get_SplitButton04()
-		SplitButtons(7) = get_SplitButton09()
-		SplitButtons(8) = get_SplitButton18()
-		SplitButtons(9) = GetSplitButton02()
-		SplitButtons(10) = get_SplitButton17()
-		SplitButtons(11) = get_SplitButton07()
-		SplitButtons(12) = get_SplitButton05()
-		SplitButtons(13) = get_SplitButton16()
-		SplitButtons(14) = get_SplitButton30()
-		SplitButtons(15) = get_SplitButton22()
-		SplitButtons(16) = get_SplitButton13()
-		SplitButtons(17) = get_SplitButton03()
-		SplitButtons(18) = get_SplitButton11()
-		SplitButtons(19) = get_SplitButton19()
-		SplitButtons(20) = get_SplitButton24()
-		SplitButtons(21) = GetSplitButton14()
-		SplitButtons(22) = GetSplitButton22()
-		SplitButtons(23) = GetSplitButton18()
-		SplitButtons(24) = GetSplitButton12()
-		SplitButtons(25) = GetSplitButton08()
-		SplitButtons(26) = GetSplitButton10()
-		SplitButtons(27) = GetSplitButton16()
-		SplitButtons(28) = GetSplitButton20()
-		SplitButtons(29) = GetFormButton10()
-		SplitButtons(30) = GetFormButton16()
-		SplitButtons(31) = GetFormButton14()
-		SplitButtons(32) = GetFormButton09()
-		SplitButtons(33) = GetFormButton06()
-		SplitButtons(34) = GetFormButton07()
-		SplitButtons(35) = GetFormButton12()
-		SplitButtons(36) = GetFormButton15()
-		SplitButtons(37) = GetFormButton18()
-		SplitButtons(38) = get_FourthSplitButton()
-		SplitButtons(39) = GetFormButton28()
-		SplitButtons(40) = GetFormButton24()
-		SplitButtons(41) = GetFormButton20()
-		SplitButtons(42) = GetFormButton22()
-		SplitButtons(43) = GetFormButton26()
-		SplitButtons(44) = get_SecondSplitButton()
-		SplitButtons(45) = get_TwelfthSplitButton()
-		SplitButtons(46) = get_TwentiethSplitButton()
-		SplitButtons(47) = get_SixteenthSplitButton()
-		SplitButtons(48) = get_TenthSplitButton()
-		SplitButtons(49) = get_SixthSplitButton()
-		SplitButtons(50) = get_EighthSplitButton()
-		SplitButtons(51) = get_FourteenthSplitButton()
-		SplitButtons(52) = get_EighteenthSplitButton()
-		SplitButtons(53) = get_ThirteenthSplitButton()
-		SplitButtons(54) = get_FifthSplitButton()
-		SplitButtons(55) = get_NinthSplitButton()
-		SplitButtons(56) = get_FifteenthSplitButton()
-		SplitButtons(57) = get_NineteenthSplitButton()
-		SplitButtons(58) = get_SeventeenthSplitButton()
-		SplitButtons(59) = get_EleventhSplitButton()
-		SplitButtons(60) = get_SeventhSplitButton()
-		SplitButtons(61) = GetFormButton25()
-		SplitButtons(62) = GetFormButton17()
-		SplitButtons(63) = GetFormButton21()
-		SplitButtons(64) = GetFormButton27()
-		SplitButtons(65) = get_ThirdSplitButton()
-		SplitButtons(66) = get_FirstSplitButton()
-		SplitButtons(67) = GetFormButton23()
-		SplitButtons(68) = GetFormButton19()
-		SplitButtons(69) = GetFormButton11()
-		SplitButtons(70) = GetFormButton05()
-		SplitButtons(71) = GetFormButton08()
-		SplitButtons(72) = GetFormButton13()
-		SplitButtons(73) = GetFormButton04()
-		SplitButtons(74) = GetFormButton03()
-		SplitButtons(75) = GetFormButton02()
-		SplitButtons(76) = GetFormButton01()
-		SplitButtons(77) = GetSplitButton15()
-		SplitButtons(78) = GetSplitButton07()
-		SplitButtons(79) = GetSplitButton11()
-		SplitButtons(80) = GetSplitButton17()
-		SplitButtons(81) = GetSplitButton21()
-		SplitButtons(82) = GetSplitButton19()
-		SplitButtons(83) = GetSplitButton13()
-		SplitButtons(84) = GetSplitButton09()
-		SplitButtons(85) = GetSplitButton06()
-		SplitButtons(86) = GetSplitButton05()
-		SplitButtons(87) = GetSplitButton04()
-		SplitButtons(88) = GetSplitButton03()
-		SplitButtons(89) = get_SplitButton27()
-		SplitButtons(90) = get_SplitButton20()
-		SplitButtons(91) = get_SplitButton23()
-		SplitButtons(92) = get_SplitButton29()
-		SplitButtons(93) = GetSplitButton01()
-		SplitButtons(94) = get_SplitButton31()
-		SplitButtons(95) = get_SplitButton25()
-		SplitButtons(96) = get_SplitButton21()
-		SplitButtons(97) = get_SplitButton12()
-		SplitButtons(98) = get_SplitButton10()
-		SplitButtons(99) = get_SplitButton08()
-		SplitButtons(100) = get_SplitButton06()
-		SplitButtons(101) = GetButtonLine101()
+		SplitButtons(0) = SplitButton01
+		SplitButtons(1) = SplitButton02
+		SplitButtons(2) = SplitButton15
+		SplitButtons(3) = SplitButton28
+		SplitButtons(4) = SplitButton26
+		SplitButtons(5) = SplitButton14
+		SplitButtons(6) = SplitButton04
+		SplitButtons(7) = SplitButton09
+		SplitButtons(8) = SplitButton18
+		SplitButtons(9) = SplitButton02
+		SplitButtons(10) = SplitButton17
+		SplitButtons(11) = SplitButton07
+		SplitButtons(12) = SplitButton05
+		SplitButtons(13) = SplitButton16
+		SplitButtons(14) = SplitButton30
+		SplitButtons(15) = SplitButton22
+		SplitButtons(16) = SplitButton13
+		SplitButtons(17) = SplitButton03
+		SplitButtons(18) = SplitButton11
+		SplitButtons(19) = SplitButton19
+		SplitButtons(20) = SplitButton24
+		SplitButtons(21) = SplitButton14
+		SplitButtons(22) = SplitButton22
+		SplitButtons(23) = SplitButton18
+		SplitButtons(24) = SplitButton12
+		SplitButtons(25) = SplitButton08
+		SplitButtons(26) = SplitButton10
+		SplitButtons(27) = SplitButton16
+		SplitButtons(28) = SplitButton20
+		SplitButtons(29) = FormButton10
+		SplitButtons(30) = FormButton16
+		SplitButtons(31) = FormButton14
+		SplitButtons(32) = FormButton09
+		SplitButtons(33) = FormButton06
+		SplitButtons(34) = FormButton07
+		SplitButtons(35) = FormButton12
+		SplitButtons(36) = FormButton15
+		SplitButtons(37) = FormButton18
+		SplitButtons(38) = FourthSplitButton
+		SplitButtons(39) = FormButton28
+		SplitButtons(40) = FormButton24
+		SplitButtons(41) = FormButton20
+		SplitButtons(42) = FormButton22
+		SplitButtons(43) = FormButton26
+		SplitButtons(44) = SecondSplitButton
+		SplitButtons(45) = TwelfthSplitButton
+		SplitButtons(46) = TwentiethSplitButton
+		SplitButtons(47) = SixteenthSplitButton
+		SplitButtons(48) = TenthSplitButton
+		SplitButtons(49) = SixthSplitButton
+		SplitButtons(50) = EighthSplitButton
+		SplitButtons(51) = FourteenthSplitButton
+		SplitButtons(52) = EighteenthSplitButton
+		SplitButtons(53) = ThirteenthSplitButton
+		SplitButtons(54) = FifthSplitButton
+		SplitButtons(55) = NinthSplitButton
+		SplitButtons(56) = FifteenthSplitButton
+		SplitButtons(57) = NineteenthSplitButton
+		SplitButtons(58) = SeventeenthSplitButton
+		SplitButtons(59) = EleventhSplitButton
+		SplitButtons(60) = SeventhSplitButton
+		SplitButtons(61) = FormButton25
+		SplitButtons(62) = FormButton17
+		SplitButtons(63) = FormButton21
+		SplitButtons(64) = FormButton27
+		SplitButtons(65) = ThirdSplitButton
+		SplitButtons(66) = FirstSplitButton
+		SplitButtons(67) = FormButton23
+		SplitButtons(68) = FormButton19
+		SplitButtons(69) = FormButton11
+		SplitButtons(70) = FormButton05
+		SplitButtons(71) = FormButton08
+		SplitButtons(72) = FormButton13
+		SplitButtons(73) = FormButton04
+		SplitButtons(74) = FormButton03
+		SplitButtons(75) = FormButton02
+		SplitButtons(76) = FormButton01
+		SplitButtons(77) = SplitButton15
+		SplitButtons(78) = SplitButton07
+		SplitButtons(79) = SplitButton11
+		SplitButtons(80) = SplitButton17
+		SplitButtons(81) = SplitButton21
+		SplitButtons(82) = SplitButton19
+		SplitButtons(83) = SplitButton13
+		SplitButtons(84) = SplitButton09
+		SplitButtons(85) = SplitButton06
+		SplitButtons(86) = SplitButton05
+		SplitButtons(87) = SplitButton04
+		SplitButtons(88) = SplitButton03
+		SplitButtons(89) = SplitButton27
+		SplitButtons(90) = SplitButton20
+		SplitButtons(91) = SplitButton23
+		SplitButtons(92) = SplitButton29
+		SplitButtons(93) = SplitButton01
+		SplitButtons(94) = SplitButton31
+		SplitButtons(95) = SplitButton25
+		SplitButtons(96) = SplitButton21
+		SplitButtons(97) = SplitButton12
+		SplitButtons(98) = SplitButton10
+		SplitButtons(99) = SplitButton08
+		SplitButtons(100) = SplitButton06
+		SplitButtons(101) = ButtonLine101
 	End Sub
 
 
 	Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)
         ' The timer is turned off before any previews are drawn.
-        get_RefreshTimer().Enabled = False
+        RefreshTimer.Enabled = False
         ' Handlers are attached only when events are not suppressed; the previews are drawn either
         ' way. SplitButtons must already be filled when this runs.
         If Not _suppressEvents Then
