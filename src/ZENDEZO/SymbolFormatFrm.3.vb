@@ -15,81 +15,81 @@ Partial Public NotInheritable Class SymbolFormatFrm
 		Text = _sourceFileName
 
 		If SymbolGroups.ShowRadiusPct Then
-			GetCommandPanel().Visible = True
+			CommandPanel.Visible = True
 			Height = ImageFactory.Get(685)
 		Else
-			GetCommandPanel().Visible = False
+			CommandPanel.Visible = False
 			Height = ImageFactory.Get(620)
 		End If
 
 		'Set the format source to the object.
-		GetButtonPanel().Visible = False
+		ButtonPanel.Visible = False
 		' All three panels start hidden so the Select shows exactly one; an unmatched FormatSource
 		' leaves all hidden.
-		GetFooterPanel().Visible = False
-		GetFormatPanel().Visible = False
+		FooterPanel.Visible = False
+		FormatPanel.Visible = False
 
 		If Not _isSymbolChanged Then
 			' Without a changed symbol the Group source is not offered, so a Group setting becomes
 			' SingleBase before the Select below; the hidden third radio is then never checked.
 			If SymbolGroups.FormatSource = Enums._ObjectFormatSource.Group Then SymbolGroups.FormatSource = Enums._ObjectFormatSource.SingleBase
-			GetRadioThree().Visible = False
+			RadioThree.Visible = False
 
 			' Switch these two
-			GetRadioOne().Top = GetRadioTwo().Top
+			RadioOne.Top = RadioTwo.Top
 			' Order matters: radio one takes radio two's old position first, then radio two fills
 			' the gap left by the hidden radio three.
-			GetRadioTwo().Top = GetRadioThree().Top
+			RadioTwo.Top = RadioThree.Top
 		End If
 
 		Select Case SymbolGroups.FormatSource
 			Case Enums._ObjectFormatSource.Group
-				GetButtonPanel().Visible = True
-				GetRadioThree().Checked = True
+				ButtonPanel.Visible = True
+				RadioThree.Checked = True
 			Case Enums._ObjectFormatSource.SingleBase
-				GetFooterPanel().Visible = True
-				GetRadioTwo().Checked = True
+				FooterPanel.Visible = True
+				RadioTwo.Checked = True
 			Case Enums._ObjectFormatSource.Multiple
-				GetFormatPanel().Visible = True
-				GetRadioOne().Checked = True
+				FormatPanel.Visible = True
+				RadioOne.Checked = True
 		End Select
 
 		' Display symbol and group info at bottom of dialog
-		GetRadioThree().Text = StringTable.ReadString(240619) & _formFileName
+		RadioThree.Text = StringTable.ReadString(240619) & _formFileName
 
 		' This timer waits for the dialog to pop up.
-		GetTimer().Interval = 10
-		GetTimer().Enabled = True
+		Timer.Interval = 10
+		Timer.Enabled = True
 
 		' Configure the spin boxes.
-		Dim spinBox As SpinBoxNC = GetWidthSpinBox()
+		Dim spinBox As SpinBoxNC = WidthSpinBox
 		' The width box holds the maximum radius percent and the height box the minimum.
 		SetSpinBoxValue(spinBox, SymbolGroups.RadiusPctMax)
-		SetWidthSpinBox(spinBox)
-		spinBox = GetHeightSpinBox()
+		WidthSpinBox = spinBox
+		spinBox = HeightSpinBox
 		SetSpinBoxValue(spinBox, SymbolGroups.RadiusPctMin)
-		SetHeightSpinBox(spinBox)
+		HeightSpinBox = spinBox
 
 
 		'Add the handlers for when the menu items and radiobuttons change.
 		If Not _isLoading Then
-			AddHandler GetExportMenuItem().Click, AddressOf OnMenuItemClick
-			AddHandler GetPrintMenuItem().Click, AddressOf OnMenuItemClick
-			AddHandler GetExitMenuItem().Click, AddressOf OnMenuItemClick
-			AddHandler GetOpenMenuItem().Click, AddressOf OnMenuItemClick
-			AddHandler GetSaveMenuItem().Click, AddressOf OnMenuItemClick
-			AddHandler GetHelpMenuItem().Click, AddressOf OnMenuItemClick
+			AddHandler ExportMenuItem.Click, AddressOf OnMenuItemClick
+			AddHandler PrintMenuItem.Click, AddressOf OnMenuItemClick
+			AddHandler ExitMenuItem.Click, AddressOf OnMenuItemClick
+			AddHandler OpenMenuItem.Click, AddressOf OnMenuItemClick
+			AddHandler SaveMenuItem.Click, AddressOf OnMenuItemClick
+			AddHandler HelpMenuItem.Click, AddressOf OnMenuItemClick
 
-			AddHandler GetRadioTwo().CheckedChanged, AddressOf FormatSourceChanged
-			AddHandler GetRadioOne().CheckedChanged, AddressOf FormatSourceChanged
-			AddHandler GetRadioThree().CheckedChanged, AddressOf FormatSourceChanged
+			AddHandler RadioTwo.CheckedChanged, AddressOf FormatSourceChanged
+			AddHandler RadioOne.CheckedChanged, AddressOf FormatSourceChanged
+			AddHandler RadioThree.CheckedChanged, AddressOf FormatSourceChanged
 
 			Call StyleMapper.AttachHoverHandlers(Me, StyleMapper.ControlPosition.Primary)
 
-			_lineIndex = ImageFactory.ScaleValue(GetMainSplitter().SplitterDistance)
+			_lineIndex = ImageFactory.ScaleValue(MainSplitter.SplitterDistance)
 			_symbolIndex = _lineIndex
-			GetMainSplitter().SplitterDistance = _lineIndex
-			GetMainSplitter().IsSplitterFixed = False
+			MainSplitter.SplitterDistance = _lineIndex
+			MainSplitter.IsSplitterFixed = False
 		End If
 
 		Call InitializeSplitButtons()

@@ -14,7 +14,7 @@ Partial Public NotInheritable Class SymbolFormatFrm
         Dim SymbolGroupsName As String
 
         SymbolGroupsName = CType(sender, System.Windows.Forms.ToolStripMenuItem).Name
-        If SymbolGroupsName = GetExportMenuItem().Name Then
+        If SymbolGroupsName = ExportMenuItem.Name Then
             For I = 0 To GlobalSettings.DefaultEndIndex
                 ' Grp is set before each draw because GetHighlightedSymbol is given the whole
                 ' structure, not the index I.
@@ -34,7 +34,7 @@ Partial Public NotInheritable Class SymbolFormatFrm
             Next
             ' Redraw and sync the controls once after the loop rather than once per group.
             RefreshState()
-        ElseIf SymbolGroupsName = GetPrintMenuItem().Name Then       'Open
+        ElseIf SymbolGroupsName = PrintMenuItem.Name Then       'Open
             Dim OFD As System.Windows.Forms.OpenFileDialog
             OFD = New System.Windows.Forms.OpenFileDialog
             With OFD
@@ -72,7 +72,7 @@ Partial Public NotInheritable Class SymbolFormatFrm
                     End Using
                 End If
             End With
-        ElseIf SymbolGroupsName = GetExitMenuItem().Name Then       'Save
+        ElseIf SymbolGroupsName = ExitMenuItem.Name Then       'Save
             Dim SFD As System.Windows.Forms.SaveFileDialog
             SFD = New System.Windows.Forms.SaveFileDialog
             With SFD
@@ -105,7 +105,7 @@ Partial Public NotInheritable Class SymbolFormatFrm
                     End Using
                 End If
             End With
-        ElseIf SymbolGroupsName = GetHelpMenuItem().Name Then
+        ElseIf SymbolGroupsName = HelpMenuItem.Name Then
             ' This branch resets every group to the built-in defaults. The alternate image set
             ' uses AssignShapes, the normal set uses FillSymbols.
             Dim DefaultSymbols As SymbolCatalog
@@ -126,7 +126,7 @@ Partial Public NotInheritable Class SymbolFormatFrm
                 End If
             Next
             RefreshState()
-        ElseIf SymbolGroupsName = GetOpenMenuItem().Name Then       'OpenF
+        ElseIf SymbolGroupsName = OpenMenuItem.Name Then       'OpenF
             Dim OFD As System.Windows.Forms.OpenFileDialog
             OFD = New System.Windows.Forms.OpenFileDialog
             With OFD
@@ -162,7 +162,7 @@ Partial Public NotInheritable Class SymbolFormatFrm
                     End Using
                 End If
             End With
-        ElseIf SymbolGroupsName = GetSaveMenuItem().Name Then       'SaveF
+        ElseIf SymbolGroupsName = SaveMenuItem.Name Then       'SaveF
             Dim SFD As System.Windows.Forms.SaveFileDialog
             SFD = New System.Windows.Forms.SaveFileDialog
             With SFD
@@ -211,22 +211,22 @@ Partial Public NotInheritable Class SymbolFormatFrm
             If CType(sender, System.Windows.Forms.RadioButton).Checked Then
                 ' All three panels are hidden first, so exactly one is visible once the Select
                 ' Case runs.
-                GetFooterPanel().Visible = False
-                GetFormatPanel().Visible = False
-                GetButtonPanel().Visible = False
+                FooterPanel.Visible = False
+                FormatPanel.Visible = False
+                ButtonPanel.Visible = False
                 Select Case CType(sender, System.Windows.Forms.RadioButton).Name
                     ' RadioTwo maps to the footer panel and SingleBase, RadioOne to the format
                     ' panel and Multiple, and RadioThree to the button panel and Group.
-                    Case GetRadioTwo().Name
-                        GetFooterPanel().Visible = True
+                    Case RadioTwo.Name
+                        FooterPanel.Visible = True
                         SymbolGroups.FormatSource = Enums._ObjectFormatSource.SingleBase
 
-                    Case GetRadioOne().Name
-                        GetFormatPanel().Visible = True
+                    Case RadioOne.Name
+                        FormatPanel.Visible = True
                         SymbolGroups.FormatSource = Enums._ObjectFormatSource.Multiple
 
-                    Case GetRadioThree().Name
-                        GetButtonPanel().Visible = True
+                    Case RadioThree.Name
+                        ButtonPanel.Visible = True
                         SymbolGroups.FormatSource = Enums._ObjectFormatSource.Group
                 End Select
                 RefreshState()

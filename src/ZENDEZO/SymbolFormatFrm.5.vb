@@ -106,11 +106,11 @@ Partial Public NotInheritable Class SymbolFormatFrm
     End Sub
 	
     Private Sub ApplySplitterLayout(ByVal sender As Object, e As EventArgs) Handles Me.Resize
-        Dim splitter As SplitContainer = GetMainSplitter()
+        Dim splitter As SplitContainer = MainSplitter
         ' Resizing reapplies the last stored splitter distance (_symbolIndex), so the split
         ' position survives a resize.
         ChartHelpers.SetSplitPanelCollapse(_symbolIndex, splitter)
-        SetMainSplitter(splitter)
+        MainSplitter = splitter
     End Sub
 
     Private Sub OnSplitterMoved(ByVal sender As Object, ByVal e As SplitterEventArgs)
@@ -118,13 +118,13 @@ Partial Public NotInheritable Class SymbolFormatFrm
         If _isLoading Then
             ' The distance is capped at _lineIndex. For example, with _lineIndex = 200, a drag to
             ' 250 snaps back to 200. The capped value is the one stored for resize.
-            If GetMainSplitter().SplitterDistance > _lineIndex Then
-                GetMainSplitter().SplitterDistance = _lineIndex
+            If MainSplitter.SplitterDistance > _lineIndex Then
+                MainSplitter.SplitterDistance = _lineIndex
             End If
-            _symbolIndex = GetMainSplitter().SplitterDistance
-            Dim splitter As SplitContainer = GetMainSplitter()
+            _symbolIndex = MainSplitter.SplitterDistance
+            Dim splitter As SplitContainer = MainSplitter
             ChartHelpers.SetSplitPanelCollapse(_symbolIndex, splitter)
-            SetMainSplitter(splitter)
+            MainSplitter = splitter
 
         End If
 
@@ -135,108 +135,108 @@ Partial Public NotInheritable Class SymbolFormatFrm
         ' The order of these assignments sets which button stands for which group index.
         ' Reordering them changes which symbol each button shows.
         ReDim _splitButtons(GlobalSettings.DefaultEndIndex)
-        _splitButtons(0) = GetSplitButton1()
-        _splitButtons(1) = GetSplitButton2()
-        _splitButtons(2) = GetSplitButton132()
-        _splitButtons(3) = GetSplitButton262()
-        _splitButtons(4) = GetSplitButton24()
-        _splitButtons(5) = GetSplitButton123()
-        _splitButtons(6) = GetSplitButton42()
-        _splitButtons(7) = GetSplitButton92()
-        _splitButtons(8) = GetSplitButton16()
-        _splitButtons(9) = GetActionButton02()
-        _splitButtons(10) = GetSplitButton15()
-        _splitButtons(11) = GetSplitButton72()
-        _splitButtons(12) = GetSplitButton5()
-        _splitButtons(13) = GetSplitButton143()
-        _splitButtons(14) = GetSplitButton282()
-        _splitButtons(15) = GetSplitButton203()
-        _splitButtons(16) = GetSplitButton113()
-        _splitButtons(17) = GetSplitButton33()
-        _splitButtons(18) = GetSplitButton10()
-        _splitButtons(19) = GetSplitButton173()
-        _splitButtons(20) = GetSplitButton222()
-        _splitButtons(21) = GetActionButton14()
-        _splitButtons(22) = GetActionButton22()
-        _splitButtons(23) = GetActionButton18()
-        _splitButtons(24) = GetActionButton12()
-        _splitButtons(25) = GetActionButton08()
-        _splitButtons(26) = GetActionButton10()
-        _splitButtons(27) = GetActionButton16()
-        _splitButtons(28) = GetActionButton20()
-        _splitButtons(29) = GetSplitButton103()
-        _splitButtons(30) = GetSplitButton163()
-        _splitButtons(31) = GetSplitButton14()
-        _splitButtons(32) = GetSplitButton93()
-        _splitButtons(33) = GetSplitButton62()
-        _splitButtons(34) = GetSplitButton7()
-        _splitButtons(35) = GetSplitButton122()
-        _splitButtons(36) = GetSplitButton152()
-        _splitButtons(37) = GetSplitButton183()
-        _splitButtons(38) = GetSplitButton4()
-        _splitButtons(39) = GetSplitButton28()
-        _splitButtons(40) = GetSplitButton242()
-        _splitButtons(41) = GetSplitButton202()
-        _splitButtons(42) = GetSplitButton22()
-        _splitButtons(43) = GetSplitButton26()
-        _splitButtons(44) = GetSplitButton210()
-        _splitButtons(45) = GetSplitButton12()
-        _splitButtons(46) = GetSplitButton20()
-        _splitButtons(47) = GetSplitButton162()
-        _splitButtons(48) = GetSplitButton102()
-        _splitButtons(49) = GetSplitButton6()
-        _splitButtons(50) = GetSplitButton83()
-        _splitButtons(51) = GetSplitButton142()
-        _splitButtons(52) = GetSplitButton182()
-        _splitButtons(53) = GetSplitButton13()
-        _splitButtons(54) = GetSplitButton52()
-        _splitButtons(55) = GetSplitButton9()
-        _splitButtons(56) = GetSplitButton153()
-        _splitButtons(57) = GetSplitButton192()
-        _splitButtons(58) = GetSplitButton172()
-        _splitButtons(59) = GetSplitButton112()
-        _splitButtons(60) = GetSplitButton73()
-        _splitButtons(61) = GetSplitButton25()
-        _splitButtons(62) = GetSplitButton17()
-        _splitButtons(63) = GetSplitButton21()
-        _splitButtons(64) = GetSplitButton272()
-        _splitButtons(65) = GetSplitButton32()
-        _splitButtons(66) = GetSplitButton110()
-        _splitButtons(67) = GetSplitButton23()
-        _splitButtons(68) = GetSplitButton19()
-        _splitButtons(69) = GetSplitButton11()
-        _splitButtons(70) = GetSplitButton53()
-        _splitButtons(71) = GetSplitButton82()
-        _splitButtons(72) = GetSplitButton133()
-        _splitButtons(73) = GetSplitButton43()
-        _splitButtons(74) = GetSplitButton3()
-        _splitButtons(75) = GetSplitButton211()
-        _splitButtons(76) = GetSplitButton18()
-        _splitButtons(77) = GetActionButton15()
-        _splitButtons(78) = GetActionButton07()
-        _splitButtons(79) = GetActionButton11()
-        _splitButtons(80) = GetActionButton17()
-        _splitButtons(81) = GetActionButton21()
-        _splitButtons(82) = GetActionButton19()
-        _splitButtons(83) = GetActionButton13()
-        _splitButtons(84) = GetActionButton09()
-        _splitButtons(85) = GetActionButton06()
-        _splitButtons(86) = GetActionButton05()
-        _splitButtons(87) = GetActionButton04()
-        _splitButtons(88) = GetActionButton03()
-        _splitButtons(89) = GetSplitButton252()
-        _splitButtons(90) = GetSplitButton184()
-        _splitButtons(91) = GetSplitButton212()
-        _splitButtons(92) = GetSplitButton27()
-        _splitButtons(93) = GetActionButton01()
-        _splitButtons(94) = GetSplitButton29()
-        _splitButtons(95) = GetSplitButton232()
-        _splitButtons(96) = GetSplitButton193()
-        _splitButtons(97) = GetLabel82()
-        _splitButtons(98) = GetLabel73()
-        _splitButtons(99) = GetSplitButton8()
-        _splitButtons(100) = GetSplitButton63()
-        _splitButtons(101) = GetSplitButton()
+        _splitButtons(0) = SplitButton1
+        _splitButtons(1) = SplitButton2
+        _splitButtons(2) = SplitButton132
+        _splitButtons(3) = SplitButton262
+        _splitButtons(4) = SplitButton24
+        _splitButtons(5) = SplitButton123
+        _splitButtons(6) = SplitButton42
+        _splitButtons(7) = SplitButton92
+        _splitButtons(8) = SplitButton16
+        _splitButtons(9) = ActionButton02
+        _splitButtons(10) = SplitButton15
+        _splitButtons(11) = SplitButton72
+        _splitButtons(12) = SplitButton5
+        _splitButtons(13) = SplitButton143
+        _splitButtons(14) = SplitButton282
+        _splitButtons(15) = SplitButton203
+        _splitButtons(16) = SplitButton113
+        _splitButtons(17) = SplitButton33
+        _splitButtons(18) = SplitButton10
+        _splitButtons(19) = SplitButton173
+        _splitButtons(20) = SplitButton222
+        _splitButtons(21) = ActionButton14
+        _splitButtons(22) = ActionButton22
+        _splitButtons(23) = ActionButton18
+        _splitButtons(24) = ActionButton12
+        _splitButtons(25) = ActionButton08
+        _splitButtons(26) = ActionButton10
+        _splitButtons(27) = ActionButton16
+        _splitButtons(28) = ActionButton20
+        _splitButtons(29) = SplitButton103
+        _splitButtons(30) = SplitButton163
+        _splitButtons(31) = SplitButton14
+        _splitButtons(32) = SplitButton93
+        _splitButtons(33) = SplitButton62
+        _splitButtons(34) = SplitButton7
+        _splitButtons(35) = SplitButton122
+        _splitButtons(36) = SplitButton152
+        _splitButtons(37) = SplitButton183
+        _splitButtons(38) = SplitButton4
+        _splitButtons(39) = SplitButton28
+        _splitButtons(40) = SplitButton242
+        _splitButtons(41) = SplitButton202
+        _splitButtons(42) = SplitButton22
+        _splitButtons(43) = SplitButton26
+        _splitButtons(44) = SplitButton210
+        _splitButtons(45) = SplitButton12
+        _splitButtons(46) = SplitButton20
+        _splitButtons(47) = SplitButton162
+        _splitButtons(48) = SplitButton102
+        _splitButtons(49) = SplitButton6
+        _splitButtons(50) = SplitButton83
+        _splitButtons(51) = SplitButton142
+        _splitButtons(52) = SplitButton182
+        _splitButtons(53) = SplitButton13
+        _splitButtons(54) = SplitButton52
+        _splitButtons(55) = SplitButton9
+        _splitButtons(56) = SplitButton153
+        _splitButtons(57) = SplitButton192
+        _splitButtons(58) = SplitButton172
+        _splitButtons(59) = SplitButton112
+        _splitButtons(60) = SplitButton73
+        _splitButtons(61) = SplitButton25
+        _splitButtons(62) = SplitButton17
+        _splitButtons(63) = SplitButton21
+        _splitButtons(64) = SplitButton272
+        _splitButtons(65) = SplitButton32
+        _splitButtons(66) = SplitButton110
+        _splitButtons(67) = SplitButton23
+        _splitButtons(68) = SplitButton19
+        _splitButtons(69) = SplitButton11
+        _splitButtons(70) = SplitButton53
+        _splitButtons(71) = SplitButton82
+        _splitButtons(72) = SplitButton133
+        _splitButtons(73) = SplitButton43
+        _splitButtons(74) = SplitButton3
+        _splitButtons(75) = SplitButton211
+        _splitButtons(76) = SplitButton18
+        _splitButtons(77) = ActionButton15
+        _splitButtons(78) = ActionButton07
+        _splitButtons(79) = ActionButton11
+        _splitButtons(80) = ActionButton17
+        _splitButtons(81) = ActionButton21
+        _splitButtons(82) = ActionButton19
+        _splitButtons(83) = ActionButton13
+        _splitButtons(84) = ActionButton09
+        _splitButtons(85) = ActionButton06
+        _splitButtons(86) = ActionButton05
+        _splitButtons(87) = ActionButton04
+        _splitButtons(88) = ActionButton03
+        _splitButtons(89) = SplitButton252
+        _splitButtons(90) = SplitButton184
+        _splitButtons(91) = SplitButton212
+        _splitButtons(92) = SplitButton27
+        _splitButtons(93) = ActionButton01
+        _splitButtons(94) = SplitButton29
+        _splitButtons(95) = SplitButton232
+        _splitButtons(96) = SplitButton193
+        _splitButtons(97) = label82
+        _splitButtons(98) = label73
+        _splitButtons(99) = SplitButton8
+        _splitButtons(100) = SplitButton63
+        _splitButtons(101) = SplitButton
 		
 	End Sub
 	
@@ -245,7 +245,7 @@ Partial Public NotInheritable Class SymbolFormatFrm
 		' first load, because attaching them again would make one click fire several times.
 		Static _isDirty As Boolean
 		Dim i As Integer
-        GetTimer().Enabled = False
+        Timer.Enabled = False
         If Not _isDirty Then
             For i = 0 To GlobalSettings.DefaultEndIndex
                 AddHandler _splitButtons(i).ButtonClicked, AddressOf SymbolButtonClick
@@ -267,10 +267,10 @@ Partial Public NotInheritable Class SymbolFormatFrm
 		If _isLoading Then
 			' Buttons are matched by control name. The width box sets the largest size
 			' (RadiusPctMax) and the height box sets the smallest (RadiusPctMin).
-			If CType(sender, RenlevoControls.SpinBoxNC).Name = GetWidthSpinBox().Name Then
-				SymbolGroups.RadiusPctMax = CInt(GetWidthSpinBox().Value)
-			ElseIf CType(sender, RenlevoControls.SpinBoxNC).Name = GetHeightSpinBox().Name Then
-				SymbolGroups.RadiusPctMin = CInt(GetHeightSpinBox().Value)
+			If CType(sender, RenlevoControls.SpinBoxNC).Name = WidthSpinBox.Name Then
+				SymbolGroups.RadiusPctMax = CInt(WidthSpinBox.Value)
+			ElseIf CType(sender, RenlevoControls.SpinBoxNC).Name = HeightSpinBox.Name Then
+				SymbolGroups.RadiusPctMin = CInt(HeightSpinBox.Value)
 			End If
 			RefreshState()
 		End If
