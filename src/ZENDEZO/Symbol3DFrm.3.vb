@@ -15,15 +15,15 @@ Partial Public NotInheritable Class Symbol3DFrm
     ' on the checked one gives one refresh per switch.
     If DirectCast(d, RadioButton).Checked Then
       Select Case DirectCast(d, RadioButton).Name
-        Case Me.GetRadioButton1().Name
+        Case Me.RadioButton1.Name
           ' The fill color button is usable only for SingleCustom.
-          Me.GetSplitButton2().Enabled = False
+          Me.SplitButton2.Enabled = False
           _changeAllSettings.FillChangeType = Enums._ObjectFillChangeAllType.Groups
-        Case Me.GetRadioButton3().Name
-          Me.GetSplitButton2().Enabled = True
+        Case Me.RadioButton3.Name
+          Me.SplitButton2.Enabled = True
           _changeAllSettings.FillChangeType = Enums._ObjectFillChangeAllType.SingleCustom
-        Case Me.GetRadioButton2().Name
-          Me.GetSplitButton2().Enabled = False
+        Case Me.RadioButton2.Name
+          Me.SplitButton2.Enabled = False
           _changeAllSettings.FillChangeType = Enums._ObjectFillChangeAllType.Defaults
       End Select
       RefreshPreview(0)
@@ -54,7 +54,7 @@ Partial Public NotInheritable Class Symbol3DFrm
     If Not UseChangeAll Then
       Dim _index As Integer = 0
       Dim _sym As SymbolStructure = AxisHelper.HighlightSymbol(_presetIndex, _symbol)
-      Dim pb As PictureBoxNC = GetPictureBox2()
+      Dim pb As PictureBoxNC = PictureBox2
       Dim _img As Image = pb.Image
       PlotFormFactory.DrawClonedSymbol(_index, _sym, _img)
       pb.Image = _img
@@ -66,27 +66,27 @@ Partial Public NotInheritable Class Symbol3DFrm
       ' The change-all preview is reset to an Auto, DimGray symbol first. Only the checked
       ' properties are then layered on, so unchecked ones never show.
       AxisHelper.ConfigureSymbol(_currentSymbol, Enums._SymbolShapes.Auto, Color.DimGray)
-      If GetCheckBox6().Checked = True Then _currentSymbol.Shape = _currentShape
-      If GetCheckBox5().Checked = True Then
+      If CheckBox6.Checked = True Then _currentSymbol.Shape = _currentShape
+      If CheckBox5.Checked = True Then
         ' The custom fill is previewed only for SingleCustom. Groups and Defaults leave the fill
         ' as reset above.
-        If GetRadioButton3().Checked Then _currentSymbol.Fill = _fillBackup
+        If RadioButton3.Checked Then _currentSymbol.Fill = _fillBackup
       End If
-      If GetCheckBox4().Checked = True Then _currentSymbol.FillTransparency = GetSpinBox3().Value
-      If GetCheckBox3().Checked = True Then
-        _currentSymbol.PcntSize = System.Convert.ToSingle(GetSpinBox1().Value)
+      If CheckBox4.Checked = True Then _currentSymbol.FillTransparency = SpinBox3.Value
+      If CheckBox3.Checked = True Then
+        _currentSymbol.PcntSize = System.Convert.ToSingle(SpinBox1.Value)
       End If
-      If GetCheckBox2().Checked = True Then
-        _currentSymbol.BorderWidth = System.Convert.ToSingle(GetSpinBox2().Value)
+      If CheckBox2.Checked = True Then
+        _currentSymbol.BorderWidth = System.Convert.ToSingle(SpinBox2.Value)
       End If
-      If GetCheckBox1().Checked = True Then
+      If CheckBox1.Checked = True Then
         _currentSymbol.BorderColor = _borderColorBackup
       End If
-      If GetCheckBox7().Checked = True Then
-        _currentSymbol.BorderColorTransparency = GetSpinBox4().Value
+      If CheckBox7.Checked = True Then
+        _currentSymbol.BorderColorTransparency = SpinBox4.Value
       End If
       Dim _index As Integer = 0
-      Dim pb As PictureBoxNC = GetPictureBox2()
+      Dim pb As PictureBoxNC = PictureBox2
       Dim _img As Image = pb.Image
       PlotFormFactory.DrawClonedSymbol(_index, _currentSymbol, _img)
       pb.Image = _img
@@ -97,41 +97,41 @@ Partial Public NotInheritable Class Symbol3DFrm
   Private Sub UpdateControlEnablement(ByVal s As SymbolStructure)
     ' With a border width of 0, the border color and border transparency controls are disabled.
     ' The width box stays enabled so the width can be raised again.
-    If GetSpinBox2().Value = 0 Then
+    If SpinBox2.Value = 0 Then
       Dim _shape As Integer = s.Shape.Value
       Select Case _shape
         Case Enums._SymbolShapes.Auto
-          Me.GetLabel6().Enabled = False
-          Me.GetLabel5().Enabled = True
-          Me.GetLabel4().Enabled = False
-          Me.GetSplitButton1().Enabled = False
-          Me.GetSpinBox2().Enabled = True
-          Me.GetSpinBox4().Enabled = False
+          Me.Label6.Enabled = False
+          Me.Label5.Enabled = True
+          Me.Label4.Enabled = False
+          Me.SplitButton1.Enabled = False
+          Me.SpinBox2.Enabled = True
+          Me.SpinBox4.Enabled = False
         Case Else
-          Me.GetLabel6().Enabled = False
-          Me.GetLabel5().Enabled = True
-          Me.GetLabel4().Enabled = False
-          Me.GetSplitButton1().Enabled = False
-          Me.GetSpinBox2().Enabled = True
-          Me.GetSpinBox4().Enabled = False
+          Me.Label6.Enabled = False
+          Me.Label5.Enabled = True
+          Me.Label4.Enabled = False
+          Me.SplitButton1.Enabled = False
+          Me.SpinBox2.Enabled = True
+          Me.SpinBox4.Enabled = False
       End Select
     Else
       Dim _shape As Integer = s.Shape.Value
       Select Case _shape
         Case Enums._SymbolShapes.Auto
-          Me.GetLabel6().Enabled = True
-          Me.GetLabel5().Enabled = True
-          Me.GetLabel4().Enabled = True
-          Me.GetSplitButton1().Enabled = True
-          Me.GetSpinBox2().Enabled = True
-          Me.GetSpinBox4().Enabled = True
+          Me.Label6.Enabled = True
+          Me.Label5.Enabled = True
+          Me.Label4.Enabled = True
+          Me.SplitButton1.Enabled = True
+          Me.SpinBox2.Enabled = True
+          Me.SpinBox4.Enabled = True
         Case Else
-          Me.GetLabel6().Enabled = True
-          Me.GetLabel5().Enabled = True
-          Me.GetLabel4().Enabled = True
-          Me.GetSplitButton1().Enabled = True
-          Me.GetSpinBox2().Enabled = True
-          Me.GetSpinBox4().Enabled = True
+          Me.Label6.Enabled = True
+          Me.Label5.Enabled = True
+          Me.Label4.Enabled = True
+          Me.SplitButton1.Enabled = True
+          Me.SpinBox2.Enabled = True
+          Me.SpinBox4.Enabled = True
       End Select
     End If
   End Sub
@@ -139,66 +139,66 @@ Partial Public NotInheritable Class Symbol3DFrm
 #Region " Activate Apply All Form Objects "
   Private Sub UpdateLayoutVisibility()
     If UseChangeAll Then
-      Me.GetPanel6().Visible = True
-      Me.GetLabel2().Visible = False
-      Me.GetPanelBlueBorder3().Visible = False
-      Me.GetPanel5().Visible = True
-      Me.GetPanel4().Visible = False
-      Me.GetPanelHeadingUnderlineTop1().Visible = False
-      Me.GetPanel9().Visible = False
-      Me.GetPanel8().Visible = False
-      Me.GetPanel10().Visible = False
-      Me.GetPanel7().Visible = False
-      Me.GetPanelHeadingUnderlineTop2().Visible = False
-      Me.get_PanelBorderWidth().Visible = False
-      Me.get_PanelBorderColor().Visible = False
-      Me.GetPanel11().Visible = False
-      Me.GetButton4().Visible = False
-      Me.GetButton3().Visible = False
+      Me.Panel6.Visible = True
+      Me.Label2.Visible = False
+      Me.PanelBlueBorder3.Visible = False
+      Me.Panel5.Visible = True
+      Me.Panel4.Visible = False
+      Me.PanelHeadingUnderlineTop1.Visible = False
+      Me.Panel9.Visible = False
+      Me.Panel8.Visible = False
+      Me.Panel10.Visible = False
+      Me.Panel7.Visible = False
+      Me.PanelHeadingUnderlineTop2.Visible = False
+      Me.PanelBorderWidth.Visible = False
+      Me.PanelBorderColor.Visible = False
+      Me.Panel11.Visible = False
+      Me.Button4.Visible = False
+      Me.Button3.Visible = False
       ' Defaults are loaded only on first use, so the checkbox states from an earlier change-all
       ' session are kept.
       If Not _changeAllSettings.Initialized Then _changeAllSettings.ResetDefaults(_isFillEnabled)
-      Me.GetCheckBox6().Checked = _changeAllSettings.SymbolShapeActive
-      Me.GetCheckBox5().Checked = _changeAllSettings.SymbolFillActive
-      Me.GetCheckBox4().Checked = _changeAllSettings.SymbolTransparencyActive
-      Me.GetCheckBox3().Checked = _changeAllSettings.SymbolSizeActive
-      Me.GetCheckBox2().Checked = _changeAllSettings.BorderWidthActive
-      Me.GetCheckBox1().Checked = _changeAllSettings.BorderColorActive
-      Me.GetCheckBox7().Checked = _changeAllSettings.BorderTransparencyActive
-      Me.GetPanel6().Top = Me.GetLabel8().Top - 2
+      Me.CheckBox6.Checked = _changeAllSettings.SymbolShapeActive
+      Me.CheckBox5.Checked = _changeAllSettings.SymbolFillActive
+      Me.CheckBox4.Checked = _changeAllSettings.SymbolTransparencyActive
+      Me.CheckBox3.Checked = _changeAllSettings.SymbolSizeActive
+      Me.CheckBox2.Checked = _changeAllSettings.BorderWidthActive
+      Me.CheckBox1.Checked = _changeAllSettings.BorderColorActive
+      Me.CheckBox7.Checked = _changeAllSettings.BorderTransparencyActive
+      Me.Panel6.Top = Me.Label8.Top - 2
       If _isFillEnabled Then
-        Me.GetRadioButton1().Text = StringTable.GetString(171866) & _presetName
-        Me.GetSplitButton2().Location = New System.Drawing.Point(Me.GetPanel6().Left + Me.GetRadioButton3().Right + ImageFactory.ScaleWidth(5), Me.GetPanel6().Top + Me.GetRadioButton3().Top - ImageFactory.Get(6))
+        Me.RadioButton1.Text = StringTable.GetString(171866) & _presetName
+        Me.SplitButton2.Location = New System.Drawing.Point(Me.GetPanel6().Left + Me.GetRadioButton3().Right + ImageFactory.ScaleWidth(5), Me.GetPanel6().Top + Me.GetRadioButton3().Top - ImageFactory.Get(6))
       Else
-        Me.GetRadioButton1().Visible = False
+        Me.RadioButton1.Visible = False
         ' Order matters: RadioButton2 takes RadioButton3's old top before RadioButton3 moves into
         ' the slot of the hidden RadioButton1. Swapping the two lines would stack both buttons at
         ' one position.
-        Me.GetRadioButton2().Top = Me.GetRadioButton3().Top
-        Me.GetRadioButton3().Top = Me.GetRadioButton1().Top
+        Me.RadioButton2.Top = Me.RadioButton3.Top
+        Me.RadioButton3.Top = Me.RadioButton1.Top
         ' This runs after the move, so the color button follows RadioButton3 to its new top. It
         ' sits 5 scaled pixels right of the button.
-        Me.GetSplitButton2().Location = New System.Drawing.Point(Me.GetPanel6().Left + Me.GetRadioButton3().Right + ImageFactory.ScaleWidth(5), Me.GetPanel6().Top + Me.GetRadioButton3().Top - ImageFactory.Get(6))
+        Me.SplitButton2.Location = New System.Drawing.Point(Me.Panel6.Left + Me.RadioButton3.Right + ImageFactory.ScaleWidth(5), Me.Panel6.Top + Me.RadioButton3.Top - ImageFactory.Get(6))
       End If
       ' The button is placed in the parent's coordinates over Panel6, so it is brought to the
       ' front to stay visible.
-      Me.GetSplitButton2().BringToFront()
-      Me.GetLabel12().Visible = False
+      Me.SplitButton2.BringToFront()
+      Me.Label12.Visible = False
     Else
       ' At the default end preset, the color button is hidden. Label12 shows the preset text in
       ' its place, 3 scaled pixels further left.
       If _presetIndex = GlobalSettings.DefaultEndIndex Then
-        Me.GetSplitButton2().Visible = False
-        Me.GetLabel12().Text = StringTable.GetString(171901) & _presetName & StringTable.GetString(37224)
-        Me.GetLabel12().Left = Me.GetSplitButton2().Left - ImageFactory.ScaleWidth(3)
+        Me.SplitButton2.Visible = False
+        Me.Label12.Text = StringTable.GetString(171901) & _presetName & StringTable.GetString(37224)
+        Me.Label12.Left = Me.SplitButton2.Left - ImageFactory.ScaleWidth(3)
       Else
-        Me.GetLabel12().Visible = False
+        Me.Label12.Visible = False
       End If
-      Me.GetPanel6().Visible = False
-      Me.GetLabel2().Visible = True
-      Me.GetPanelBlueBorder3().Visible = True
-      Me.GetPanel5().Visible = False
-      Me.GetButton4().Visible = False
+      Me.Panel6.Visible = False
+      Me.Label2.Visible = True
+      Me.PanelBlueBorder3.Visible = True
+      Me.Panel5.Visible = False
+      Me.Button4.Visible = False
     End If
   End Sub
 #End Region
@@ -212,17 +212,17 @@ Partial Public NotInheritable Class Symbol3DFrm
     Me._defaultSymbol.Fill.Initialized = False
     Me._defaultSymbol.Fill.Reset(Color.Black)
     Me._defaultSymbol.BorderWidth = 0
-    Me.GetSpinBox1().Value = _symbol.PcntSize
-    Me.GetSpinBox2().Value = System.Convert.ToDecimal(_symbol.BorderWidth)
-    Me.GetSpinBox4().Value = _symbol.BorderColorTransparency
-    Me.GetSpinBox3().Value = _symbol.FillTransparency
-    PlotFormFactory.DrawClonedSymbol(1, Me._defaultSymbol, Me.GetDropDownButton1().Image)
-    Dim _button As Button = Me.GetSplitButton2()
+    Me.SpinBox1.Value = _symbol.PcntSize
+    Me.SpinBox2.Value = System.Convert.ToDecimal(_symbol.BorderWidth)
+    Me.SpinBox4.Value = _symbol.BorderColorTransparency
+    Me.SpinBox3.Value = _symbol.FillTransparency
+    PlotFormFactory.DrawClonedSymbol(1, Me._defaultSymbol, Me.DropDownButton1.Image)
+    Dim _button As Button = Me.SplitButton2
     PlotRenderer3.RenderColorButton(0, _button, _symbol.Fill.SolidColor)
-    Me.SetSplitButton2(CType(_button, SplitButton))
-    _button = Me.GetSplitButton1()
+    Me.SplitButton2 = CType(_button, SplitButton)
+    _button = Me.SplitButton1
     PlotRenderer3.RenderColorButton(0, _button, _symbol.BorderColor)
-    Me.SetSplitButton1(CType(_button, SplitButton))
+    Me.SplitButton1 = CType(_button, SplitButton)
     UpdateControlEnablement(_symbol)
     ' These snapshots are what the change-all preview reads for shape, fill and border color.
     If UseChangeAll Then
@@ -234,15 +234,15 @@ Partial Public NotInheritable Class Symbol3DFrm
           ' Groups needs fill enabled. Otherwise the setting falls back to Defaults and is
           ' rewritten, so the stored type matches the checked button.
           If _isFillEnabled Then
-            Me.GetRadioButton1().Checked = True
+            Me.RadioButton1.Checked = True
           Else
-            Me.GetRadioButton2().Checked = True
+            Me.RadioButton2.Checked = True
             Me._changeAllSettings.FillChangeType = Enums._ObjectFillChangeAllType.Defaults
           End If
         Case Enums._ObjectFillChangeAllType.SingleCustom
-          Me.GetRadioButton3().Checked = True
+          Me.RadioButton3.Checked = True
         Case Enums._ObjectFillChangeAllType.Defaults
-          Me.GetRadioButton2().Checked = True
+          Me.RadioButton2.Checked = True
       End Select
     End If
   End Sub
@@ -254,19 +254,19 @@ Partial Public NotInheritable Class Symbol3DFrm
   ''' </summary>
   Private Sub ApplyCheckedChanges()
     AxisHelper.ConfigureSymbol(_currentSymbol, Enums._SymbolShapes.Auto, Color.Red)
-    If GetCheckBox6().Checked Then
+    If CheckBox6.Checked Then
       _symbol.FontSize = _currentSymbol.FontSize
       _symbol.Shape = _currentSymbol.Shape.Clone
     End If
-    If GetCheckBox5().Checked Then _symbol.Fill = _currentSymbol.Fill.Clone
-    If GetCheckBox4().Checked Then _symbol.FillTransparency = _currentSymbol.FillTransparency
-    If GetCheckBox3().Checked Then
+    If CheckBox5.Checked Then _symbol.Fill = _currentSymbol.Fill.Clone
+    If CheckBox4.Checked Then _symbol.FillTransparency = _currentSymbol.FillTransparency
+    If CheckBox3.Checked Then
       _symbol.Radius = _currentSymbol.Radius
       _symbol.PcntSize = _currentSymbol.PcntSize
     End If
-    If GetCheckBox2().Checked Then _symbol.BorderWidth = _currentSymbol.BorderWidth
-    If GetCheckBox1().Checked Then _symbol.BorderColor = _currentSymbol.BorderColor
-    If GetCheckBox7().Checked Then _symbol.BorderColorTransparency = _currentSymbol.BorderColorTransparency
+    If CheckBox2.Checked Then _symbol.BorderWidth = _currentSymbol.BorderWidth
+    If CheckBox1.Checked Then _symbol.BorderColor = _currentSymbol.BorderColor
+    If CheckBox7.Checked Then _symbol.BorderColorTransparency = _currentSymbol.BorderColorTransparency
     ' The fill change type always leaves here as Groups when fill is enabled, else Defaults.
     If _isFillEnabled Then
       _changeAllSettings.FillChangeType = Enums._ObjectFillChangeAllType.Groups
