@@ -14,16 +14,16 @@ Partial Public NotInheritable Class ValuesFrm
             _flag2 = True
         End If
 
-        GetRefreshTimer().Interval = 10
-        GetRefreshTimer().Enabled = True
+        RefreshTimer.Interval = 10
+        RefreshTimer.Enabled = True
 
         If _valueGroups1.Group(0).ValueType = Enums._ValueType.SingleValue Then
-            GetInnerPanel4().Visible = False
-            GetInnerPanel3().Visible = True
+            InnerPanel4.Visible = False
+            InnerPanel3.Visible = True
             Radio_SingleColor.Checked = True
         Else
-            GetInnerPanel3().Visible = False
-            GetInnerPanel4().Visible = True
+            InnerPanel3.Visible = False
+            InnerPanel4.Visible = True
             Radio_MultiColors.Checked = True
         End If
 
@@ -34,14 +34,14 @@ Partial Public NotInheritable Class ValuesFrm
         AddHandler Radio_MultiColors.CheckedChanged, AddressOf RadioCheckedChanged
 
         StyleMapper.AttachHoverHandlers(Me, StyleMapper.ControlPosition.Primary)
-        AddHandler GetExpandButton().ButtonClicked, AddressOf DropDownButtonClicked
+        AddHandler ExpandButton.ButtonClicked, AddressOf DropDownButtonClicked
 
         'initial splitter distance
-        _index4 = ImageFactory.GetSplitDistance(GetMainSplitContainer().SplitterDistance)
+        _index4 = ImageFactory.GetSplitDistance(MainSplitContainer.SplitterDistance)
 
         _index3 = _index4
-        GetMainSplitContainer().SplitterDistance = _index4
-        GetMainSplitContainer().IsSplitterFixed = False
+        MainSplitContainer.SplitterDistance = _index4
+        MainSplitContainer.IsSplitterFixed = False
         End If
 
         ConfigureDropDownButton()
@@ -118,8 +118,8 @@ Partial Public NotInheritable Class ValuesFrm
         Name = Radio.Name
         Select Case Name
             Case Radio_SingleColor.Name
-                GetInnerPanel4().Visible = False
-                GetInnerPanel3().Visible = True
+                InnerPanel4.Visible = False
+                InnerPanel3.Visible = True
 
                 ' Every group is set because FormLoad picks the panel from group 0's ValueType
                 ' alone.
@@ -128,8 +128,8 @@ Partial Public NotInheritable Class ValuesFrm
                 Next
 
             Case Radio_MultiColors.Name
-                GetInnerPanel3().Visible = False
-                GetInnerPanel4().Visible = True
+                InnerPanel3.Visible = False
+                InnerPanel4.Visible = True
                 Dim Count As Integer
                 For Count = 0 to 100
                     _valueGroups1.Group(Count).ValueType = Enums._ValueType.MultiValue
@@ -167,7 +167,7 @@ Partial Public NotInheritable Class ValuesFrm
     'The is the main change method for the Dropdown changed event
     Private Sub DropDownButtonClicked(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim LevelIndex As Integer
-        LevelIndex = GetExpandButton().SelectedIndex + 1
+        LevelIndex = ExpandButton.SelectedIndex + 1
         ' Clearing _flag1 makes the ValueChanged events raised by the bulk spin box updates below
         ' return early. The preview is then redrawn once at the end, not once per box.
         _flag1 = False
@@ -258,7 +258,7 @@ Partial Public NotInheritable Class ValuesFrm
             Exit Sub
         End If
 
-        With GetExpandButton()
+        With ExpandButton
             .DDWT.ButtonHeightInc = 7
             .DDWT.ButtonWidthInc = 7
             .DDWT.ColumnCount = 1
@@ -302,10 +302,10 @@ Partial Public NotInheritable Class ValuesFrm
     Private Sub SplitterPanelResized(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
         ' Reapplies the last accepted splitter distance after the form is resized.
         Dim Distance As Integer = _index3
-        Dim Container As SplitContainer = GetMainSplitContainer()
+        Dim Container As SplitContainer = MainSplitContainer
         ChartHelpers.SetSplitPanelCollapse(Distance, Container)
 
-        SetMainSplitContainer(Container)
+        MainSplitContainer = Container
     End Sub
     'reset the original values
     Public Sub GhostReset()
@@ -321,15 +321,15 @@ Partial Public NotInheritable Class ValuesFrm
         End If
 
         ' The splitter may not move beyond the distance computed at first load.
-        If GetMainSplitContainer().SplitterDistance > _index4 Then
-            GetMainSplitContainer().SplitterDistance = _index4
+        If MainSplitContainer.SplitterDistance > _index4 Then
+            MainSplitContainer.SplitterDistance = _index4
         End If
 
         ' The accepted distance is stored so the Resize handler can reapply it.
-        _index3 = GetMainSplitContainer().SplitterDistance
-        Dim Container As SplitContainer = GetMainSplitContainer()
+        _index3 = MainSplitContainer.SplitterDistance
+        Dim Container As SplitContainer = MainSplitContainer
         ChartHelpers.SetSplitPanelCollapse(_index3, Container)
-        SetMainSplitContainer(Container)
+        MainSplitContainer = Container
     End Sub
 End Class
 End Namespace
