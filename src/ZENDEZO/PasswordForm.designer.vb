@@ -376,9 +376,6 @@ Partial Class PasswordForm
         Me.Menu_Analysis = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Graphics = New System.Windows.Forms.ToolStripMenuItem()
         Me.P_140_DataEntrySearch_3 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.RecentList = New System.Windows.Forms.ContextMenuStrip()
-        Me.FavoritesList = New System.Windows.Forms.ContextMenuStrip()
-        Me.CurrentsList = New System.Windows.Forms.ContextMenuStrip()
         Me._helpVideosGettingStartedMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me._separator49 = New System.Windows.Forms.ToolStripSeparator()
         Me._helpVideosAllMenu = New System.Windows.Forms.ToolStripMenuItem()
@@ -1792,18 +1789,6 @@ Partial Class PasswordForm
         '
         Me.PanelContextMenu.Items.Add(Me.P_140_DataEntrySearch_3)
         Me.P_140_DataEntrySearch_3.Name = "P_140_DataEntrySearch_3"
-        '
-        'RecentList
-        '
-        Me.RecentList.Name = "RecentList"
-        '
-        'FavoritesList
-        '
-        Me.FavoritesList.Name = "FavoritesList"
-        '
-        'CurrentsList
-        '
-        Me.CurrentsList.Name = "CurrentsList"
         '
         '_helpVideosGettingStartedMenu
         '
