@@ -168,7 +168,7 @@ Partial Public NotInheritable Class Symbol3DFrm
       Me.Panel6.Top = Me.Label8.Top - 2
       If _isFillEnabled Then
         Me.RadioButton1.Text = StringTable.GetString(171866) & _presetName
-        Me.SplitButton2.Location = New System.Drawing.Point(Me.GetPanel6().Left + Me.GetRadioButton3().Right + ImageFactory.ScaleWidth(5), Me.GetPanel6().Top + Me.GetRadioButton3().Top - ImageFactory.Get(6))
+        Me.SplitButton2.Location = New System.Drawing.Point(Me.Panel6.Left + Me.RadioButton3.Right + ImageFactory.ScaleWidth(5), Me.Panel6.Top + Me.RadioButton3.Top - ImageFactory.Get(6))
       Else
         Me.RadioButton1.Visible = False
         ' Order matters: RadioButton2 takes RadioButton3's old top before RadioButton3 moves into
