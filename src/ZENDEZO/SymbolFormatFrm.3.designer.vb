@@ -17,7 +17,7 @@ Partial NotInheritable Class SymbolFormatFrm
     Friend WithEvents label68 As System.Windows.Forms.Label
     Friend WithEvents label83 As System.Windows.Forms.Label
     Friend WithEvents label69 As System.Windows.Forms.Label
-    Friend WithEvents label82 As System.Windows.Forms.Label
+    Friend WithEvents label82 As RenlevoControls.SplitButton
     Friend WithEvents label70 As System.Windows.Forms.Label
     Friend WithEvents label81 As System.Windows.Forms.Label
     Friend WithEvents label71 As System.Windows.Forms.Label
@@ -40,7 +40,7 @@ Partial NotInheritable Class SymbolFormatFrm
     Friend WithEvents btnSym46 As RenlevoControls.SplitButton
     Friend WithEvents label72 As System.Windows.Forms.Label
     Friend WithEvents label79 As System.Windows.Forms.Label
-    Friend WithEvents label73 As System.Windows.Forms.Label
+    Friend WithEvents label73 As RenlevoControls.SplitButton
     Friend WithEvents label78 As System.Windows.Forms.Label
     Friend WithEvents label74 As System.Windows.Forms.Label
     Friend WithEvents label77 As System.Windows.Forms.Label
