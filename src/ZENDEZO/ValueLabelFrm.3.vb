@@ -11,57 +11,57 @@ Partial Public NotInheritable Class ValueLabelFrm
   Private Sub OnFormLoad(ByVal d As Object, ByVal e As System.EventArgs) Handles MyBase.Load
     If GlobalSettings.CurrentUserInfo.IsHighDpi Then
       ImageFactory.ScaleForm(Me, False)
-      GetOrangeButton().Image = ImageFactory.ScaleImage(GetOrangeButton().Image, 1.0, True)
-      CloseButton().Top -= 1
-      GetSecondButton().Top -= 1
-      SaveButton().Top -= 1
+      OrangeButton.Image = ImageFactory.ScaleImage(OrangeButton.Image, 1.0, True)
+      CloseButton.Top -= 1
+      SecondButton.Top -= 1
+      SaveButton.Top -= 1
       CancelButton().Top -= 1
-      ResetButton().Top -= 1
+      ResetButton.Top -= 1
       HelpButton().Top -= 1
     End If
     ' Matches the grid's look to the active form's preview spread.
-    DataSpread().Skin = AppHost.Forms.GetActiveForm().get_PreviewSpread().Skin
+    DataSpread.Skin = AppHost.Forms.GetActiveForm().get_PreviewSpread().Skin
     ConfigureSpreadSheet()
   End Sub
 
   Private Sub OnEditMenuClick(ByVal d As Object, ByVal e As System.EventArgs)
-    If DataSpread().EditMode Then
+    If DataSpread.EditMode Then
       ' While a cell is being edited, clipboard and undo act on the cell editor's text, not on the
       ' sheet or its UndoManager.
-      With CType(DataSpread().EditingControl, GeneralEditor)
+      With CType(DataSpread.EditingControl, GeneralEditor)
         Select Case CType(d, ToolStripMenuItem).Name
-          Case FileMenuItem().Name
+          Case FileMenuItem.Name
             .Cut()
-          Case EditMenuItem().Name
+          Case EditMenuItem.Name
             .Copy()
-          Case ViewMenuItem().Name
+          Case ViewMenuItem.Name
             .Paste()
-          Case HelpMenuItem().Name
+          Case HelpMenuItem.Name
             .Undo()
             ' The editor keeps one undo step. The item stays disabled until OnEditorNotify reports
             ' a new change.
-            HelpMenuItem().Enabled = False
+            HelpMenuItem.Enabled = False
         End Select
       End With
     Else
       Select Case CType(d, ToolStripMenuItem).Name
-        Case FileMenuItem().Name
+        Case FileMenuItem.Name
           ' Cut and paste go through the UndoManager so the Undo item can reverse them. Copy
           ' changes nothing and is not recorded.
           Dim ActionCut As ClipboardCutUndoAction = New ClipboardCutUndoAction
-          Dim b As Boolean = DataSpread().UndoManager.PerformUndoAction(ActionCut)
-        Case EditMenuItem().Name
+          Dim b As Boolean = DataSpread.UndoManager.PerformUndoAction(ActionCut)
+        Case EditMenuItem.Name
           DataSheet().ClipboardCopy()
-        Case ViewMenuItem().Name
+        Case ViewMenuItem.Name
           Dim ActionPaste As ClipboardPasteUndoAction = New ClipboardPasteUndoAction
-          Dim b As Boolean = DataSpread().UndoManager.PerformUndoAction(ActionPaste)
-        Case ToolsMenuItem().Name
+          Dim b As Boolean = DataSpread.UndoManager.PerformUndoAction(ActionPaste)
+        Case ToolsMenuItem.Name
           Dim ActionPasteRange As PasteRangeUndoAction = New PasteRangeUndoAction
-          Dim b As Boolean = DataSpread().UndoManager.PerformUndoAction(ActionPasteRange)
-        Case HelpMenuItem().Name
-          Dim b As Boolean = DataSpread().UndoManager.Undo()
-        Case ExportMenuItem().Name
-          Dim b As Boolean = DataSpread().UndoManager.Redo()
+          Dim b As Boolean = DataSpread.UndoManager.PerformUndoAction(ActionPasteRange)
+        Case HelpMenuItem.Name
+          Dim b As Boolean = DataSpread.UndoManager.Undo()
+        Case ExportMenuItem.Name
+          Dim b As Boolean = DataSpread.UndoManager.Redo()
       End Select
     End If
   End Sub
@@ -69,25 +69,25 @@ Partial Public NotInheritable Class ValueLabelFrm
   Private Sub OnContextMenuOpening(ByVal d As Object, ByVal e As System.ComponentModel.CancelEventArgs)
     ' The cell editor has no range paste or redo, so those items and their separator are hidden in
     ' edit mode.
-    If DataSpread().EditMode Then
-      ExportMenuItem().Visible = False
-      HelpMenuItem().Text = StringTable.ReadString(414799)
-      ToolsMenuItem().Visible = False
-      SecondSeparator().Visible = False
+    If DataSpread.EditMode Then
+      ExportMenuItem.Visible = False
+      HelpMenuItem.Text = StringTable.ReadString(414799)
+      ToolsMenuItem.Visible = False
+      SecondSeparator.Visible = False
     Else
-      ToolsMenuItem().Visible = True
-      ExportMenuItem().Visible = True
-      SecondSeparator().Visible = True
-      HelpMenuItem().Text = StringTable.ReadString(122925)
-      If DataSpread().UndoManager.CanUndo Then
-        HelpMenuItem().Enabled = True
+      ToolsMenuItem.Visible = True
+      ExportMenuItem.Visible = True
+      SecondSeparator.Visible = True
+      HelpMenuItem.Text = StringTable.ReadString(122925)
+      If DataSpread.UndoManager.CanUndo Then
+        HelpMenuItem.Enabled = True
       Else
-        HelpMenuItem().Enabled = False
+        HelpMenuItem.Enabled = False
       End If
-      If DataSpread().UndoManager.CanRedo Then
-        ExportMenuItem().Enabled = True
+      If DataSpread.UndoManager.CanRedo Then
+        ExportMenuItem.Enabled = True
       Else
-        ExportMenuItem().Enabled = False
+        ExportMenuItem.Enabled = False
       End If
     End If
   End Sub
@@ -150,18 +150,18 @@ Partial Public NotInheritable Class ValueLabelFrm
     ' SecondRadioButton saves the grid into _namedList before another source replaces the grid.
     If CType(d, RadioButton).Checked Then
       Select Case CType(d, RadioButton).Name
-        Case SecondRadioButton().Name
+        Case SecondRadioButton.Name
           SetScreenInputState(0)
           _labelSource = AppEnums.ValueLabelSource.Ascending
           SetUpValueListBox(_namedList)
-        Case FirstRadioButton().Name
+        Case FirstRadioButton.Name
           SetScreenInputState(1)
           _labelSource = AppEnums.ValueLabelSource.Descending
-          If AppHost.Forms.GetActiveForm()._exportOptions.cNumberValueLabels >= 1 And GetItemList().SelectedIndex >= 1 Then
-            SetUpValueListBox(AppHost.Forms.GetActiveForm()._exportOptions.cValueLabelLists(GetItemList().SelectedIndex))
-            TitleLabel().Text = StringTable.ReadString(434299) & ListSamples.Quote(CStr(GetItemList().SelectedItem), False) & StringTable.ReadString(244243)
+          If AppHost.Forms.GetActiveForm()._exportOptions.cNumberValueLabels >= 1 And ItemList.SelectedIndex >= 1 Then
+            SetUpValueListBox(AppHost.Forms.GetActiveForm()._exportOptions.cValueLabelLists(ItemList.SelectedIndex))
+            TitleLabel.Text = StringTable.ReadString(434299) & ListSamples.Quote(CStr(ItemList.SelectedItem), False) & StringTable.ReadString(244243)
           Else
-            TitleLabel().Text = StringTable.ReadString(483266)
+            TitleLabel.Text = StringTable.ReadString(483266)
             Dim view As SheetView = DataSheet()
             ' With no list selected, the grid is emptied rather than left showing the previous
             ' source's pairs.
@@ -169,25 +169,25 @@ Partial Public NotInheritable Class ValueLabelFrm
             OffsetQue(view)
           End If
           GetFGListLabels()
-        Case ThirdRadioButton().Name
+        Case ThirdRadioButton.Name
           SetScreenInputState(2)
           _labelSource = AppEnums.ValueLabelSource.Unsorted
       End Select
     Else
-      If CType(d, RadioButton).Name = SecondRadioButton().Name Then
+      If CType(d, RadioButton).Name = SecondRadioButton.Name Then
         PutSSCellValueLabelList(_namedList)
       End If
     End If
   End Sub
 
   Private Sub OnEditorNotify(ByVal sender As Object, ByVal e As EditorNotifyEventArgs)
-    HelpMenuItem().Enabled = True
+    HelpMenuItem.Enabled = True
   End Sub
 
   Private Sub OnEditStarted(ByVal d As Object, ByVal e As System.EventArgs)
     ' The editor gets the same menu as the sheet, so OnEditMenuClick serves both.
-    DataSpread().EditingControl.ContextMenuStrip = OptionsMenu()
-    HelpMenuItem().Enabled = False
+    DataSpread.EditingControl.ContextMenuStrip = OptionsMenu
+    HelpMenuItem.Enabled = False
     FormatParser.SetArrowKeyHandling(CType(d, FarPoint.Win.Spread.FpSpread), CType(d, FarPoint.Win.Spread.FpSpread).ActiveSheet.ActiveCell.Value)
   End Sub
 
@@ -202,18 +202,18 @@ Partial Public NotInheritable Class ValueLabelFrm
   Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
     Select Case keyData
       Case System.Windows.Forms.Keys.Tab
-        If DataSpread().Focused Then
-          Dim j As Boolean = ApplyButton().Focus()
+        If DataSpread.Focused Then
+          Dim j As Boolean = ApplyButton.Focus()
           Return True
         End If
       Case Keys.Shift Or Keys.Tab
-        If DataSpread().Focused Then
-          If FirstRadioButton().Checked Then
-            Dim j As Boolean = FirstRadioButton().Focus()
-          ElseIf SecondRadioButton().Checked Then
-            Dim j As Boolean = SecondRadioButton().Focus()
-          ElseIf ThirdRadioButton().Checked Then
-            Dim j As Boolean = ThirdRadioButton().Focus()
+        If DataSpread.Focused Then
+          If FirstRadioButton.Checked Then
+            Dim j As Boolean = FirstRadioButton.Focus()
+          ElseIf SecondRadioButton.Checked Then
+            Dim j As Boolean = SecondRadioButton.Focus()
+          ElseIf ThirdRadioButton.Checked Then
+            Dim j As Boolean = ThirdRadioButton.Focus()
           End If
           Return True
         End If
@@ -222,11 +222,11 @@ Partial Public NotInheritable Class ValueLabelFrm
   End Function
 
   Private Sub OnEnableFocusRenderer(ByVal d As Object, ByVal e As System.EventArgs)
-    DataSpread().FocusRenderer = AppHost.Forms.GetActiveForm().EnhancedFocusRenderer
+    DataSpread.FocusRenderer = AppHost.Forms.GetActiveForm().EnhancedFocusRenderer
   End Sub
 
   Private Sub OnDisableFocusRenderer(ByVal d As Object, ByVal e As System.EventArgs)
-    DataSpread().FocusRenderer = AppHost.Forms.GetActiveForm().SolidFocusRenderer
+    DataSpread.FocusRenderer = AppHost.Forms.GetActiveForm().SolidFocusRenderer
   End Sub
 
   Private Sub OnSelectValueLabelClick(ByVal d As Object, ByVal e As System.EventArgs)
@@ -319,17 +319,17 @@ Partial Public NotInheritable Class ValueLabelFrm
         ' The new list sits at index cNumberValueLabels, so the grid goes into that list and its
         ' name is appended to the list box.
         PutSSCellValueLabelList(ActiveGrid._exportOptions.cValueLabelLists(ActiveGrid._exportOptions.cNumberValueLabels))
-        Dim b As Integer = GetItemList().Items.Add(ActiveGrid._exportOptions.cValueLabelLists(ActiveGrid._exportOptions.cNumberValueLabels).Name)
+        Dim b As Integer = ItemList.Items.Add(ActiveGrid._exportOptions.cValueLabelLists(ActiveGrid._exportOptions.cNumberValueLabels).Name)
       Else
         Dim Msg As DialogResult = MessageBox.Show(StringTable.ReadString(484586), StringTable.ReadString(484744), MessageBoxButtons.OK, MessageBoxIcon.Error)
-        GetFifthButton().PerformClick()
+        FifthButton.PerformClick()
       End If
     End If
   End Sub
 
   Private Sub OnEditLabelClick(ByVal d As Object, ByVal e As System.EventArgs)
     ' _indexOffset converts the list box index into the index expected by EditValueLabelList.
-    EditValueLabelList(GetItemList().SelectedIndex + _indexOffset)
+    EditValueLabelList(ItemList.SelectedIndex + _indexOffset)
   End Sub
 
 End Class

@@ -16,7 +16,7 @@ Partial Public NotInheritable Class ValueLabelFrm
         NameNum = 1
         ' List position plus _indexOffset gives the index into the label array. The other handlers
         ' use the same mapping, and subtract the offset to go back to a list position.
-        ItemNum = GetItemList().SelectedIndex + _indexOffset
+        ItemNum = ItemList.SelectedIndex + _indexOffset
         FrmGrd._exportOptions.LabelCount = FrmGrd._exportOptions.LabelCount + 1
         ' The array's upper bound must equal the new LabelCount, so this has to follow the
         ' increment before the new top slot is written.
@@ -32,7 +32,7 @@ Partial Public NotInheritable Class ValueLabelFrm
             NameNum = NameNum + 1
         Loop
         FrmGrd._exportOptions.ValueLabel(FrmGrd._exportOptions.LabelCount).Name = NewValueLabel
-        Dim Index As Integer = GetItemList().Items.Add(FrmGrd._exportOptions.ValueLabel(FrmGrd._exportOptions.LabelCount).Name)
+        Dim Index As Integer = ItemList.Items.Add(FrmGrd._exportOptions.ValueLabel(FrmGrd._exportOptions.LabelCount).Name)
         FrmGrd._exportOptions.WorksheetModified = True
 
     End Sub
@@ -50,7 +50,7 @@ Partial Public NotInheritable Class ValueLabelFrm
         Dim n As Integer
         Dim FrmGrd As GrdFrm = AppHost.ActiveDataFactory.GetActiveForm()
 
-        ItemNum = GetItemList().SelectedIndex + _indexOffset
+        ItemNum = ItemList.SelectedIndex + _indexOffset
         ' VarNames is filled from index 1 (see VarNames(1) and VarNames(v) below). NVars is reset
         ' to 0 before each lookup.
         ReDim VarNames(0)
@@ -100,8 +100,8 @@ Partial Public NotInheritable Class ValueLabelFrm
             Else
                 NewItemNum = ItemNum
             End If
-            GetItemList().Items.RemoveAt(ItemNum - _indexOffset)
-            GetItemList().SelectedIndex = NewItemNum - _indexOffset
+            ItemList.Items.RemoveAt(ItemNum - _indexOffset)
+            ItemList.SelectedIndex = NewItemNum - _indexOffset
             DisplayCodeValues()
             FrmGrd._exportOptions.WorksheetModified = True
         End If
@@ -110,7 +110,7 @@ Partial Public NotInheritable Class ValueLabelFrm
     End Sub
 
     Private Sub RenameBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim ItemNum As Integer = GetItemList().SelectedIndex + _indexOffset
+        Dim ItemNum As Integer = ItemList.SelectedIndex + _indexOffset
         Dim Response As DialogResult
         Dim NVars As Integer = 0
         Dim NewValueLabel As String
@@ -166,7 +166,7 @@ Partial Public NotInheritable Class ValueLabelFrm
                     ' label.
                     If Not LabelFormatter.HasDuplicateLabelName(ItemNum, NewValueLabel) Then
                         .Name = NewValueLabel
-                        GetItemList().Items(ItemNum - _indexOffset) = .Name
+                        ItemList.Items(ItemNum - _indexOffset) = .Name
                         AppHost.ActiveDataFactory.GetActiveForm()._exportOptions.WorksheetModified = True
                         Exit Do
                     End If
@@ -188,44 +188,44 @@ Partial Public NotInheritable Class ValueLabelFrm
                 LabelFormatter.SetLastLabelName(NewValueLabel)
                 ' The list entry is read back from the top label slot after SetLastLabelName, not
                 ' taken from NewValueLabel.
-                Dim Index As Integer = GetItemList().Items.Add(FrmGrd._exportOptions.ValueLabel(FrmGrd._exportOptions.LabelCount).Name)
-                GetItemList().SelectedItem = FrmGrd._exportOptions.ValueLabel(FrmGrd._exportOptions.LabelCount).Name
+                Dim Index As Integer = ItemList.Items.Add(FrmGrd._exportOptions.ValueLabel(FrmGrd._exportOptions.LabelCount).Name)
+                ItemList.SelectedItem = FrmGrd._exportOptions.ValueLabel(FrmGrd._exportOptions.LabelCount).Name
                 DisplayCodeValues()
                 FrmGrd._exportOptions.WorksheetModified = True
                 ' After a successful add the dialog closes. A duplicate name shows an error and
                 ' triggers ResetButton instead.
-                CloseButton().PerformClick()
+                CloseButton.PerformClick()
             Else
                 Dim Response2 As DialogResult
                 Response2 = MessageBox.Show(StringTable.ReadString(484586), StringTable.ReadString(484744), MessageBoxButtons.OK, MessageBoxIcon.Error)
-                ResetButton().PerformClick()
+                ResetButton.PerformClick()
             End If
         End If
 
     End Sub
 
     Private Sub EditBtn2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim ItemList As ListBox = GetItemList()
+        Dim ItemList As ListBox = ItemList
         LoadValueLabels(ItemList)
-        SetItemList(CType(ItemList, RenlevoControls.ListBoxNC))
+        ItemList = CType(ItemList, RenlevoControls.ListBoxNC)
         DisplayCodeValues()
     End Sub
 
     Private Sub CloseBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        SecondButton().PerformClick()
+        SecondButton.PerformClick()
     End Sub
 
     Private Sub ValueLabelLst_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' Labels start at index 1 in the label array. This test lets only list positions that map
         ' to index 1 or above show a label. No selection (-1) clears the coding sheet instead.
-        If GetItemList().SelectedIndex >= 1 - _indexOffset Then
-            DisplayString(AppHost.ActiveDataFactory.GetActiveForm()._exportOptions.ValueLabel(GetItemList().SelectedIndex + _indexOffset))
-            TitleLabel().Text = StringTable.ReadString(434299) & ListSamples.Quote(CStr(GetItemList().SelectedItem), False) & StringTable.ReadString(244243)
+        If ItemList.SelectedIndex >= 1 - _indexOffset Then
+            DisplayString(AppHost.ActiveDataFactory.GetActiveForm()._exportOptions.ValueLabel(ItemList.SelectedIndex + _indexOffset))
+            TitleLabel.Text = StringTable.ReadString(434299) & ListSamples.Quote(CStr(ItemList.SelectedItem), False) & StringTable.ReadString(244243)
         Else
             Dim CodingSheet As FarPoint.Win.Spread.SheetView = DataSheet()
             ProcDataHelpers.ClearSheetRange(CodingSheet, 0, 0, DataSheet().RowCount, DataSheet().ColumnCount, True)
             FormatCodingSheet(CodingSheet)
-            TitleLabel().Text = StringTable.ReadString(483266)
+            TitleLabel.Text = StringTable.ReadString(483266)
         End If
         DisplayCodeValues()
 
@@ -242,7 +242,7 @@ Partial Public NotInheritable Class ValueLabelFrm
             ' Any exception from the dialog or the load shows a message with the path.
             If UCase(WorkString) <> UCase(_filePath) Then
                 _filePath = WorkString
-                GetEntryBox().Text = WorkString
+                EntryBox.Text = WorkString
                 ReadValueLabels(WorkString)
 
             End If
@@ -284,7 +284,7 @@ Partial Public NotInheritable Class ValueLabelFrm
 
     Private Sub NewFilebtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim WorkString As String
-        WorkString = Trim(GetEntryBox().Text)
+        WorkString = Trim(EntryBox.Text)
         ' The entry text is trimmed and compared without case, so reloading happens only on a real
         ' path change.
         If UCase(WorkString) <> UCase(_filePath) Then
@@ -302,7 +302,7 @@ Partial Public NotInheritable Class ValueLabelFrm
 
     Private Sub ValueLabelFrm_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' Labels are reread from the file on every activation while this option is checked.
-        If ThirdRadioButton().Checked = True Then
+        If ThirdRadioButton.Checked = True Then
             ReadValueLabels(_filePath)
         End If
     End Sub

@@ -101,78 +101,78 @@ Partial Public NotInheritable Class ValueLabelFrm
 
 		Select Case Type
 			Case 0
-				FooterPanel().Visible = True
-				GetBottomUnderline().Visible = True
-				TitleLabel().Text = StringTable.ReadString(481505)
-				ApplyButton().Visible = True
-				GetSixthButton().Visible = True
-				GetFifthButton().Visible = True
-				GetSixthPanel().Visible = True
+				FooterPanel.Visible = True
+				BottomUnderline.Visible = True
+				TitleLabel.Text = StringTable.ReadString(481505)
+				ApplyButton.Visible = True
+				SixthButton.Visible = True
+				FifthButton.Visible = True
+				SixthPanel.Visible = True
 				SetSpreadInputState(0)
-				FirstPanel().Visible = False
-				SecondPanel().Visible = False
-				ValuePanel().Visible = True
+				FirstPanel.Visible = False
+				SecondPanel.Visible = False
+				ValuePanel.Visible = True
 			Case 1
-				FooterPanel().Visible = True
-				GetBottomUnderline().Visible = False
-				If GetItemList().SelectedIndex >= 0 Then
-					TitleLabel().Text = StringTable.ReadString(434299) & ListSamples.Quote(CStr(GetItemList().SelectedItem), False) & StringTable.ReadString(244243)
+				FooterPanel.Visible = True
+				BottomUnderline.Visible = False
+				If ItemList.SelectedIndex >= 0 Then
+					TitleLabel.Text = StringTable.ReadString(434299) & ListSamples.Quote(CStr(ItemList.SelectedItem), False) & StringTable.ReadString(244243)
 				Else
-					TitleLabel().Text = StringTable.ReadString(483266)
+					TitleLabel.Text = StringTable.ReadString(483266)
 				End If
-				ApplyButton().Visible = False
-				GetSixthButton().Visible = False
-				GetFifthButton().Visible = False
-				GetSixthPanel().Visible = False
+				ApplyButton.Visible = False
+				SixthButton.Visible = False
+				FifthButton.Visible = False
+				SixthPanel.Visible = False
 				SetSpreadInputState(1)
-				SecondPanel().Visible = False
-				ValuePanel().Visible = True
-				FirstPanel().Visible = True
+				SecondPanel.Visible = False
+				ValuePanel.Visible = True
+				FirstPanel.Visible = True
 			Case 2
-				FooterPanel().Visible = True
-				ValuePanel().Visible = False
-				FirstPanel().Visible = False
-				SecondPanel().Visible = True
+				FooterPanel.Visible = True
+				ValuePanel.Visible = False
+				FirstPanel.Visible = False
+				SecondPanel.Visible = True
 			Case 3
-				FooterPanel().Visible = False
-				FirstPanel().Visible = False
-				SecondPanel().Visible = False
-				ValuePanel().Visible = True
+				FooterPanel.Visible = False
+				FirstPanel.Visible = False
+				SecondPanel.Visible = False
+				ValuePanel.Visible = True
 				SetSpreadInputState(0)
 				' This widening adds to the current width, so calling case 3 again widens the
 				' column again.
 				DataSheet().Columns(1).Width += 30
-				GetBottomUnderline().Visible = True
-				TitleLabel().Text = StringTable.ReadString(481505)
-				ApplyButton().Visible = True
-				GetSixthButton().Visible = True
-				GetFifthButton().Visible = False
-				GetSixthPanel().Visible = True
+				BottomUnderline.Visible = True
+				TitleLabel.Text = StringTable.ReadString(481505)
+				ApplyButton.Visible = True
+				SixthButton.Visible = True
+				FifthButton.Visible = False
+				SixthPanel.Visible = True
 			Case 4
 				' Height and width change relative to their current values, so case 4 is meant to
 				' run once per form.
-				FirstPanel().Height += ImageFactory.Get(15)
-				FooterPanel().Visible = False
-				GetBottomUnderline().Visible = False
+				FirstPanel.Height += ImageFactory.Get(15)
+				FooterPanel.Visible = False
+				BottomUnderline.Visible = False
 				Me.Width = Width - ImageFactory.GetScaled(30)
-				SecondButton().Left = FirstButton().Left
-				SecondButton().Text = StringTable.ReadString(1564)
-				FirstButton().Visible = False
-				GetMiddleUnderline().LabelText = StringTable.ReadString(486925) & ListSamples.Quote(GlobalSettings.CurrentFileInfoType.Name(4), False)
-				GetSecondLabel().Text = StringTable.ReadString(486972)
-				If GetItemList().SelectedIndex >= 0 Then
-					TitleLabel().Text = StringTable.ReadString(434299) & ListSamples.Quote(CStr(GetItemList().SelectedItem), False) & StringTable.ReadString(244243)
+				SecondButton.Left = FirstButton.Left
+				SecondButton.Text = StringTable.ReadString(1564)
+				FirstButton.Visible = False
+				MiddleUnderline.LabelText = StringTable.ReadString(486925) & ListSamples.Quote(GlobalSettings.CurrentFileInfoType.Name(4), False)
+				SecondLabel.Text = StringTable.ReadString(486972)
+				If ItemList.SelectedIndex >= 0 Then
+					TitleLabel.Text = StringTable.ReadString(434299) & ListSamples.Quote(CStr(ItemList.SelectedItem), False) & StringTable.ReadString(244243)
 				Else
-					TitleLabel().Text = StringTable.ReadString(483266)
+					TitleLabel.Text = StringTable.ReadString(483266)
 				End If
-				ApplyButton().Visible = False
-				GetSixthButton().Visible = False
-				GetFifthButton().Visible = False
-				GetSixthPanel().Visible = False
+				ApplyButton.Visible = False
+				SixthButton.Visible = False
+				FifthButton.Visible = False
+				SixthPanel.Visible = False
 				SetSpreadInputState(1)
-				SecondPanel().Visible = False
-				ValuePanel().Visible = True
-				FirstPanel().Visible = True
+				SecondPanel.Visible = False
+				ValuePanel.Visible = True
+				FirstPanel.Visible = True
 		End Select
 
 	End Sub
@@ -181,38 +181,38 @@ Partial Public NotInheritable Class ValueLabelFrm
 
 		Select Case Type
 			Case 0
-				DataSpread().SelectionBlockOptions = SelectionBlockOptions.Cells Or SelectionBlockOptions.Columns Or SelectionBlockOptions.Rows Or SelectionBlockOptions.Sheet
+				DataSpread.SelectionBlockOptions = SelectionBlockOptions.Cells Or SelectionBlockOptions.Columns Or SelectionBlockOptions.Rows Or SelectionBlockOptions.Sheet
 				DataSheet().Columns(0).BackColor = Color.White
 				DataSheet().Columns(1).BackColor = Color.White
 				DataSheet().Columns(0).Locked = False
 				DataSheet().Columns(1).Locked = False
 				' Case 1 clears InterfaceRenderer, so the skin is copied back from the active
 				' form's spread.
-				DataSpread().Skin = AppHost.Forms.GetActiveForm().GetSpread().Skin
-				DataSpread().SetCursor(CursorType.Normal, Nothing)
+				DataSpread.Skin = AppHost.Forms.GetActiveForm().GetSpread().Skin
+				DataSpread.SetCursor(CursorType.Normal, Nothing)
 				DataSheet().ActiveColumnIndex = 0
 				DataSheet().ActiveRowIndex = 0
-				DataSpread().ShowActiveCell(VerticalPosition.Top, HorizontalPosition.Left)
-				DataSpread().TabStop = True
-				DataSpread().ContextMenuStrip = OptionsMenu()
-				DataSpread().AllowUndo = True
+				DataSpread.ShowActiveCell(VerticalPosition.Top, HorizontalPosition.Left)
+				DataSpread.TabStop = True
+				DataSpread.ContextMenuStrip = OptionsMenu
+				DataSpread.AllowUndo = True
 			Case 1
-				DataSpread().SelectionBlockOptions = SelectionBlockOptions.None
+				DataSpread.SelectionBlockOptions = SelectionBlockOptions.None
 				DataSheet().Columns(0).BackColor = Color.WhiteSmoke
 				DataSheet().Columns(1).BackColor = Color.WhiteSmoke
 				' Locking both columns, together with no context menu and no undo, keeps the
 				' view-only grid from being edited.
 				DataSheet().Columns(0).Locked = True
 				DataSheet().Columns(1).Locked = True
-				DataSpread().InterfaceRenderer = Nothing
+				DataSpread.InterfaceRenderer = Nothing
 				DataSheet().GrayAreaBackColor = Color.LightGray
-				DataSpread().SetCursor(CursorType.LockedCell, Cursors.No)
+				DataSpread.SetCursor(CursorType.LockedCell, Cursors.No)
 				DataSheet().ActiveColumnIndex = 0
 				DataSheet().ActiveRowIndex = 0
-				DataSpread().ShowActiveCell(VerticalPosition.Top, HorizontalPosition.Left)
-				DataSpread().TabStop = False
-				DataSpread().ContextMenuStrip = Nothing
-				DataSpread().AllowUndo = False
+				DataSpread.ShowActiveCell(VerticalPosition.Top, HorizontalPosition.Left)
+				DataSpread.TabStop = False
+				DataSpread.ContextMenuStrip = Nothing
+				DataSpread.AllowUndo = False
 		End Select
 
 	End Sub
@@ -223,15 +223,15 @@ Partial Public NotInheritable Class ValueLabelFrm
 	Private Sub MasterEnableDisable()
 		' With _indexOffset 0, the first list entry does not enable the buttons. With 1, index 0
 		' does. And evaluates both sides.
-		If AppHost.Forms.GetActiveForm().Worksheet.VariableCount >= 1 And GetItemList().SelectedIndex >= 1 - _indexOffset Then
-			CloseButton().Enabled = True
-			SaveButton().Enabled = True
-			GetSecondButton().Enabled = True
+		If AppHost.Forms.GetActiveForm().Worksheet.VariableCount >= 1 And ItemList.SelectedIndex >= 1 - _indexOffset Then
+			CloseButton.Enabled = True
+			SaveButton.Enabled = True
+			SecondButton.Enabled = True
 			CancelButton().Enabled = True
 		Else
-			CloseButton().Enabled = False
-			SaveButton().Enabled = False
-			GetSecondButton().Enabled = False
+			CloseButton.Enabled = False
+			SaveButton.Enabled = False
+			SecondButton.Enabled = False
 			CancelButton().Enabled = False
 		End If
 	End Sub
@@ -252,15 +252,15 @@ Partial Public NotInheritable Class ValueLabelFrm
 		' decides the branch. Only the subscript part is shown in the label.
 		If PathHelper.IsEmptyName(VarName) <> 0 Then
 			PathHelper.ParseSubscriptedVariable(VarName, Base, Subscript)
-			GetFirstLabel().Text = StringTable.ReadString(434299) & ListSamples.Quote(Subscript, False) & StringTable.ReadString(244243)
-			GetSecondEntryBox().Text = LabelFormatter.ReadFileText(VarName, False)
+			FirstLabel.Text = StringTable.ReadString(434299) & ListSamples.Quote(Subscript, False) & StringTable.ReadString(244243)
+			SecondEntryBox.Text = LabelFormatter.ReadFileText(VarName, False)
 		ElseIf VarName = "" Then
-			GetFirstLabel().Text = StringTable.ReadString(483266)
-			GetSecondEntryBox().Text = ""
+			FirstLabel.Text = StringTable.ReadString(483266)
+			SecondEntryBox.Text = ""
 		Else
 			PathHelper.ParseSubscriptedVariable(VarName, Base1, Subscript1)
-			GetFirstLabel().Text = StringTable.ReadString(434299) & ListSamples.Quote(Subscript1, False) & StringTable.ReadString(244243)
-			GetSecondEntryBox().Text = StringTable.ReadString(487009)
+			FirstLabel.Text = StringTable.ReadString(434299) & ListSamples.Quote(Subscript1, False) & StringTable.ReadString(244243)
+			SecondEntryBox.Text = StringTable.ReadString(487009)
 		End If
 
 	End Sub

@@ -115,28 +115,28 @@ Partial Public NotInheritable Class ValueLabelFrm
         ProcDataHelpers.ReadVarInfoFromActiveSheet(AppEnums.SettingKey.Minus1, _valueLabelCount, _varInfo)
 
         ' The variable name is cut to 20 characters so the title stays short.
-        ValueLabel().Text = StringTable.ReadString(487382) & _valueLabelCount & StringTable.ReadString(49839) & ListSamples.Quote(ChartHelpers.TruncateToDefaultLength(_varInfo.Name, 20), False) & StringTable.ReadString(487447)
-        GetSecondLabel().Text = StringTable.ReadString(487464) & _valueLabelCount & StringTable.ReadString(49839) & ListSamples.Quote(ChartHelpers.TruncateToDefaultLength(_varInfo.Name, 20), False) & StringTable.ReadString(429766)
-        GetMiddleUnderline().LabelText = StringTable.ReadString(486925) & ListSamples.Quote(GlobalSettings.CurrentFileInfoType.Name(4), False)
+        ValueLabel.Text = StringTable.ReadString(487382) & _valueLabelCount & StringTable.ReadString(49839) & ListSamples.Quote(ChartHelpers.TruncateToDefaultLength(_varInfo.Name, 20), False) & StringTable.ReadString(487447)
+        SecondLabel.Text = StringTable.ReadString(487464) & _valueLabelCount & StringTable.ReadString(49839) & ListSamples.Quote(ChartHelpers.TruncateToDefaultLength(_varInfo.Name, 20), False) & StringTable.ReadString(429766)
+        MiddleUnderline.LabelText = StringTable.ReadString(486925) & ListSamples.Quote(GlobalSettings.CurrentFileInfoType.Name(4), False)
         MoveTabControlsToPanel()
         _listMode = 0
 
         ' With an offset of 0 a leading string-table entry goes first, so list i sits at index i.
         ' The match below subtracts _indexOffset and relies on this layout.
         If _indexOffset = 0 Then
-            GetItemList().Items.Add(StringTable.ReadString(466892))
+            ItemList.Items.Add(StringTable.ReadString(466892))
         End If
 
         Dim grid As GrdFrm = AppHost.Forms.GetGrdForm()
         ' Lists are 1-based, from Lists(1) to Lists(NumLists). With NumLists of 0 nothing is
         ' added.
         For listIndex As Integer = 1 To grid._exportOptions.NumLists
-            GetItemList().Items.Add(grid._exportOptions.Lists(listIndex).Name)
+            ItemList.Items.Add(grid._exportOptions.Lists(listIndex).Name)
         Next
         ' Index 0 is the leading entry here, not a list. With no lists nothing is selected, even
         ' though the leading entry exists.
         If grid._exportOptions.NumLists > 0 Then
-            GetItemList().SelectedIndex = 0
+            ItemList.SelectedIndex = 0
         End If
 
         ' The returned source decides how labelText is read: inline label pairs, the name of a
@@ -201,7 +201,7 @@ Partial Public NotInheritable Class ValueLabelFrm
         StartPosition = FormStartPosition.Manual
         ChartHelpers.AlignFormTo(CType(3, ChartHelpers.WindowTarget), owner, Me)
         Text = StringTable.ReadString(487557)
-        GetBottomUnderline().LabelText = StringTable.ReadString(487616) & ListSamples.Quote(valueLabelList.Name, False)
+        BottomUnderline.LabelText = StringTable.ReadString(487616) & ListSamples.Quote(valueLabelList.Name, False)
         MoveTabControlsToPanel()
         SetScreenInputState(3)
         _namedList = valueLabelList
@@ -223,10 +223,10 @@ Partial Public NotInheritable Class ValueLabelFrm
 
         Dim grid As GrdFrm = AppHost.Forms.GetGrdForm()
         For listIndex As Integer = 1 To grid._exportOptions.NumLists
-            GetItemList().Items.Add(grid._exportOptions.Lists(listIndex).Name)
+            ItemList.Items.Add(grid._exportOptions.Lists(listIndex).Name)
         Next
         If grid._exportOptions.NumLists > 0 Then
-            GetItemList().SelectedIndex = 0
+            ItemList.SelectedIndex = 0
             DisplayValueLabels(grid._exportOptions.Lists(1))
         End If
         RefreshControls()
