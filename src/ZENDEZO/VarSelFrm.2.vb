@@ -36,7 +36,7 @@ Partial Public NotInheritable Class VarSelFrm
         If _isCompact Then
             _allowCheckAll = True
             ShowSuffix = True
-            GetContextMenuStrip().Visible = False
+            ContextMenuStrip.Visible = False
         Else
             _allowCheckAll = GlobalSettings.UseScientificNotation
             ShowSuffix = GlobalSettings.AllowSorting
@@ -47,24 +47,24 @@ Partial Public NotInheritable Class VarSelFrm
         'Rescale the icons when the display is scaled.
         If GlobalSettings.CurrentUserInfo.IsScaled Then
             ImageFactory.ScaleForm(Me, False)
-            GetViewMenuItem().Image = ImageFactory.ScaleImage(GetViewMenuItem().Image, 1.0, True)
-            GetHelpMenuItem().Image = ImageFactory.ScaleImage(GetHelpMenuItem().Image, 1.0, True)
+            ViewMenuItem.Image = ImageFactory.ScaleImage(ViewMenuItem.Image, 1.0, True)
+            HelpMenuItem.Image = ImageFactory.ScaleImage(HelpMenuItem.Image, 1.0, True)
             FileMenu.Image = ImageFactory.ScaleImage(FileMenu.Image, 1.0, True)
-            GetExitMenuItem().Image = ImageFactory.ScaleImage(GetExitMenuItem().Image, 1.0, True)
+            ExitMenuItem.Image = ImageFactory.ScaleImage(ExitMenuItem.Image, 1.0, True)
             OpenMenuItem.Image = ImageFactory.ScaleImage(OpenMenuItem.Image, 1.0, True)
             SaveMenuItem.Image = ImageFactory.ScaleImage(SaveMenuItem.Image, 1.0, True)
             ExportMenuItem.Image = ImageFactory.ScaleImage(ExportMenuItem.Image, 1.0, True)
             PrintMenuItem.Image = ImageFactory.ScaleImage(PrintMenuItem.Image, 1.0, True)
             CloseMenuItem.Image = ImageFactory.ScaleImage(CloseMenuItem.Image, 1.0, True)
             ExitMenuItem.Image = ImageFactory.ScaleImage(ExitMenuItem.Image, 1.0, True)
-            GetCloseButton().Image = ImageFactory.ScaleImage(GetCloseButton().Image, 1.0, True)
+            CloseButton.Image = ImageFactory.ScaleImage(CloseButton.Image, 1.0, True)
             SelectButton().Image = ImageFactory.ScaleImage(SelectButton().Image, 1.0, True)
-            GetDropDownMenuItem().Image = ImageFactory.ScaleImage(GetDropDownMenuItem().Image, 1.0, True)
-            GetExportMenuItem().Image = ImageFactory.ScaleImage(GetExportMenuItem().Image, 1.0, True)
-            GetPrintMenuItem().Image = ImageFactory.ScaleImage(GetPrintMenuItem().Image, 1.0, True)
-            GetSaveMenuItem().Image = ImageFactory.ScaleImage(GetSaveMenuItem().Image, 1.0, True)
-            GetOpenMenuItem().Image = ImageFactory.ScaleImage(GetOpenMenuItem().Image, 1.0, True)
-            GetCloseMenuItem().Image = ImageFactory.ScaleImage(GetCloseMenuItem().Image, 1.0, True)
+            DropDownMenuItem.Image = ImageFactory.ScaleImage(DropDownMenuItem.Image, 1.0, True)
+            ExportMenuItem.Image = ImageFactory.ScaleImage(ExportMenuItem.Image, 1.0, True)
+            PrintMenuItem.Image = ImageFactory.ScaleImage(PrintMenuItem.Image, 1.0, True)
+            SaveMenuItem.Image = ImageFactory.ScaleImage(SaveMenuItem.Image, 1.0, True)
+            OpenMenuItem.Image = ImageFactory.ScaleImage(OpenMenuItem.Image, 1.0, True)
+            CloseMenuItem.Image = ImageFactory.ScaleImage(CloseMenuItem.Image, 1.0, True)
             NextButton.Image = ImageFactory.ScaleImage(NextButton.Image, 1.0, True)
             ApplyButton.Image = ImageFactory.ScaleImage(ApplyButton.Image, 1.0, True)
             ResetButton.Image = ImageFactory.ScaleImage(ResetButton.Image, 1.0, True)
@@ -96,22 +96,22 @@ Partial Public NotInheritable Class VarSelFrm
         Me.MinimumSize = New System.Drawing.Size(ImageFactory.ScaleWidth(646), ImageFactory.[Get](646))
 
         If Not IsUpdating Then
-            GetMainSplitContainer().Panel1MinSize = ImageFactory.[Get](320)
-            GetMainSplitContainer().Panel2MinSize = ImageFactory.[Get](146)
+            MainSplitContainer.Panel1MinSize = ImageFactory.[Get](320)
+            MainSplitContainer.Panel2MinSize = ImageFactory.[Get](146)
             If IsInitialized Then
                 ' The saved splitter distance has a separate key for each mode. Its default is the
                 ' container height minus the scaled DefaultPanelHeight, for example 600 - 200 =
                 ' 400 at unscaled size.
-                GetMainSplitContainer().SplitterDistance = CInt(SpecialFunctions.ParseDouble(ImageFactory.ReadSetting(ImageFactory.GridArea.Layout, Me.Name, StringTable.ReadString(492848), CStr(GetMainSplitContainer().Height - ImageFactory.[Get](DefaultPanelHeight)), 500)))
+                MainSplitContainer.SplitterDistance = CInt(SpecialFunctions.ParseDouble(ImageFactory.ReadSetting(ImageFactory.GridArea.Layout, Me.Name, StringTable.ReadString(492848), CStr(MainSplitContainer.Height - ImageFactory.[Get](DefaultPanelHeight)), 500)))
             Else
-                GetMainSplitContainer().SplitterDistance = CInt(SpecialFunctions.ParseDouble(ImageFactory.ReadSetting(ImageFactory.GridArea.Layout, Me.Name, StringTable.ReadString(492928), CStr(GetMainSplitContainer().Height - ImageFactory.[Get](DefaultPanelHeight)), 500)))
+                MainSplitContainer.SplitterDistance = CInt(SpecialFunctions.ParseDouble(ImageFactory.ReadSetting(ImageFactory.GridArea.Layout, Me.Name, StringTable.ReadString(492928), CStr(MainSplitContainer.Height - ImageFactory.[Get](DefaultPanelHeight)), 500)))
             End If
             Me.SetPanelCollapsed(CBool(ImageFactory.ReadSetting(ImageFactory.GridArea.Layout, Me.Name, StringTable.ReadString(492825), CStr(True), 500)))
         Else
             'expand data panel
             SetPanelCollapsed(False)
-            GetCurvedPanel().Visible = False
-            GetMainPanel().Visible = False
+            CurvedPanel.Visible = False
+            MainPanel.Visible = False
         End If
 
         ' An explicit caption wins; otherwise the title depends on the selection mode.
@@ -124,19 +124,19 @@ Partial Public NotInheritable Class VarSelFrm
         End If
 
         If IsInitialized Then
-            GetSelectionListBox().SelectionMode = SelectionMode.MultiExtended
+            SelectionListBox.SelectionMode = SelectionMode.MultiExtended
             CurvedDetailPanel.Visible = True
             _columnCount = GlobalSettings.CurrencyIndex
         Else
-            GetSelectionListBox().SelectionMode = SelectionMode.One
+            SelectionListBox.SelectionMode = SelectionMode.One
             CurvedDetailPanel.Visible = False
             _columnCount = GlobalSettings.NegativeStyleIndex
             FooterPanel.Visible = False
             CurvedDetailPanel.Visible = False
         End If
 
-        GetSelectionListBox().ItemHeight = ImageFactory.[Get](20)
-        GetSecondaryListBox().ItemHeight = GetSelectionListBox().ItemHeight
+        SelectionListBox.ItemHeight = ImageFactory.[Get](20)
+        SecondaryListBox.ItemHeight = SelectionListBox.ItemHeight
         ' A saved column count outside 1 to 15 falls back to 3 in multi-select mode and 5 in
         ' single-select mode.
         If _columnCount < 1 Or _columnCount > 15 Then
@@ -222,7 +222,7 @@ Partial Public NotInheritable Class VarSelFrm
         End If
         ' The width is measured with ColumnTotal appended, so it grows with the digit count (for
         ' example, 250 variables measures the prefix plus "250").
-        SecondLineOffset = Me.CreateGraphics().MeasureString(StringTable.ReadString(50523) & ColumnTotal, GetSelectionListBox().Font).Width
+        SecondLineOffset = Me.CreateGraphics().MeasureString(StringTable.ReadString(50523) & ColumnTotal, SelectionListBox.Font).Width
 
         InitializeSpreadSheet()
     End Sub

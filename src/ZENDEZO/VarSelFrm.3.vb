@@ -45,17 +45,17 @@ Partial Public NotInheritable Class VarSelFrm
 		End If
 
 		If IsInitialized Then
-			If GetSecondaryListBox().Items.Count > 0 Then
+			If SecondaryListBox.Items.Count > 0 Then
 				' Lists of 1000 or more items are not auto-selected.
-				If GetSecondaryListBox().Items.Count < 1000 Then
+				If SecondaryListBox.Items.Count < 1000 Then
 					Call SelectAllItems()
 				End If
 				If Not (IsUpdating) Then
 					' Several items scroll to the left edge, and a single item is centered.
-					If GetSecondaryListBox().Items.Count > 1 Then
-						ScrollToColumn(GetTopItemIndex(GetSecondaryListBox()), HorizontalPosition.Left)
+					If SecondaryListBox.Items.Count > 1 Then
+						ScrollToColumn(GetTopItemIndex(SecondaryListBox), HorizontalPosition.Left)
 					Else
-						ScrollToColumn(GetTopItemIndex(GetSecondaryListBox()), HorizontalPosition.Center)
+						ScrollToColumn(GetTopItemIndex(SecondaryListBox), HorizontalPosition.Center)
 					End If
 				End If
 			End If
@@ -63,7 +63,7 @@ Partial Public NotInheritable Class VarSelFrm
 			Call UpdateButtonLayout()
 		Else
 			If Not (IsUpdating) Then
-				If GetSelectionListBox().SelectedItems.Count > 0 Then
+				If SelectionListBox.SelectedItems.Count > 0 Then
 					' This uses the same minus-one mapping from ItemKeys to sheet column as
 					' DrawPrimaryListItem.
 					Dim index As Integer = Array.IndexOf(ItemKeys, LastDisplayedItem) - 1
@@ -121,10 +121,10 @@ Partial Public NotInheritable Class VarSelFrm
 		If Not IsUpdating Then
 			Call ImageFactory.WriteSetting(ImageFactory.GridArea.FormState, Me.Name, StringTable.ReadString(492825), _isSorted.ToString(), True)
 			If IsInitialized Then
-				Call ImageFactory.WriteSetting(ImageFactory.GridArea.FormState, Me.Name, StringTable.ReadString(492848), GetMainSplitContainer().SplitterDistance.ToString(), True)
+				Call ImageFactory.WriteSetting(ImageFactory.GridArea.FormState, Me.Name, StringTable.ReadString(492848), MainSplitContainer.SplitterDistance.ToString(), True)
 				Call ImageFactory.SaveFormPosition(Me, StringTable.ReadString(492899))
 			Else
-				Call ImageFactory.WriteSetting(ImageFactory.GridArea.FormState, Me.Name, StringTable.ReadString(492928), GetMainSplitContainer().SplitterDistance.ToString(), True)
+				Call ImageFactory.WriteSetting(ImageFactory.GridArea.FormState, Me.Name, StringTable.ReadString(492928), MainSplitContainer.SplitterDistance.ToString(), True)
 				Call ImageFactory.SaveFormPosition(Me, StringTable.ReadString(492975))
 			End If
 		End If
@@ -132,7 +132,7 @@ Partial Public NotInheritable Class VarSelFrm
 
 
 	Private Sub OnFormResize2(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
-		With GetMainSplitContainer()
+		With MainSplitContainer
 			' _visibleRowCount holds the previous height. When the form shrinks with Panel1
 			' already at its minimum, Panel1 is fixed so Panel2 takes the change. Otherwise Panel2
 			' keeps its size.
@@ -147,8 +147,8 @@ Partial Public NotInheritable Class VarSelFrm
 			End If
 			.Refresh()
 		End With
-		GetSelectionListBox().Refresh()
-		GetSecondaryListBox().Refresh()
+		SelectionListBox.Refresh()
+		SecondaryListBox.Refresh()
 		_visibleRowCount = Me.Height
 	End Sub
 
@@ -167,7 +167,7 @@ Partial Public NotInheritable Class VarSelFrm
 
 	Private Sub OnListBoxEnter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
 		Call ClearList()
-		Dim focused As Boolean = GetSelectionListBox().Focus()
+		Dim focused As Boolean = SelectionListBox.Focus()
 	End Sub
 
 
@@ -189,7 +189,7 @@ Partial Public NotInheritable Class VarSelFrm
 		Dim brush As SolidBrush = New SolidBrush(System.Drawing.Color.Black)
 		Dim tmpFont As Font = eventArgs.Font
 
-		tmpString = GetSelectionListBox().Items(eventArgs.Index)
+		tmpString = SelectionListBox.Items(eventArgs.Index)
 		Dim myImage As System.Drawing.Image = Nothing
 		Dim loc As System.Drawing.Rectangle
 
@@ -197,7 +197,7 @@ Partial Public NotInheritable Class VarSelFrm
 		' index is the zero-based sheet column: an item at ItemKeys position 3 gives column 2,
 		' suffix slot 3 and a header number of 3.
 		Dim index As Integer = Array.IndexOf(ItemKeys, tmpString) - 1
-		tmpColumn = GetTopItemIndex(GetSelectionListBox())
+		tmpColumn = GetTopItemIndex(SelectionListBox)
 
 		'Check if the item is selected
 		blfound = String.Compare(eventArgs.State.ToString, DrawItemState.Selected.ToString) > 0
@@ -214,7 +214,7 @@ Partial Public NotInheritable Class VarSelFrm
 			' Drawing a selected row pushes that selection to the sheet, but only while the list
 			' has focus. Redraws during updates or while disabled leave the sheet alone.
 			If Not IsUpdating Then
-				If GetSelectionListBox().Focused And Not IsDisabled Then
+				If SelectionListBox.Focused And Not IsDisabled Then
 					If Not SelectionSheet.Models.Selection.IsSelected(0, index) Then
 						Call ProcDataHelpers.SelectSheetRange(SelectionSheet, -1, index, -1, 1)
 						If SelectionSheet.Models.Selection.Count = 1 Then
@@ -222,11 +222,11 @@ Partial Public NotInheritable Class VarSelFrm
 						Else
 							' With several columns selected, the neighbours on both sides are
 							' scrolled into view instead of centering.
-							If index - 1 < GetSpreadSheet().GetViewportLeftColumn(0) Then
+							If index - 1 < SpreadSheet.GetViewportLeftColumn(0) Then
 								Call ScrollToColumn(index - 1, HorizontalPosition.Left)
 							End If
 
-							If index + 2 > GetSpreadSheet().GetViewportRightColumn(0) Then
+							If index + 2 > SpreadSheet.GetViewportRightColumn(0) Then
 								Call ScrollToColumn(index + 1, HorizontalPosition.Right)
 							End If
 						End If
@@ -261,7 +261,7 @@ Partial Public NotInheritable Class VarSelFrm
 		End If
 
 		'Determine if the item is in the selected list
-		If GetSecondaryListBox().Items.Contains(tmpString) Then
+		If SecondaryListBox.Items.Contains(tmpString) Then
 			If blfound Then
 				' Items already chosen are drawn in grey.
 				brush.Color = Color.FromArgb(DefaultPanelHeight, DefaultPanelHeight, DefaultPanelHeight)
@@ -330,7 +330,7 @@ Partial Public NotInheritable Class VarSelFrm
 			If SuffixTexts(index + 1) <> "" Then
 				' The suffix starts where the stripped name ends. With AllowEditing, textLeft
 				' already includes SecondLineOffset.
-				suffixWidth = Me.CreateGraphics().MeasureString(tmpStrippedString, GetSelectionListBox().Font).Width
+				suffixWidth = Me.CreateGraphics().MeasureString(tmpStrippedString, SelectionListBox.Font).Width
 				If blfound Then
 					If brush.Color = Color.Black Then
 						brush.Color = Color.White

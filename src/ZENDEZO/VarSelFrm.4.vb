@@ -19,12 +19,12 @@ Partial Public NotInheritable Class VarSelFrm
             WasDeselected = False
             If Not IsDisabled And Not _isAddingVars Then
                 UpdateButtonLayout()
-                SyncSelectionModel(GetSelectionListBox())
+                SyncSelectionModel(SelectionListBox)
             End If
         Else
             ' Before initialisation, the menu and the apply item are usable only while something
             ' is selected.
-            MainMenu().Enabled = GetSelectionListBox().SelectedItems.Count > 0
+            MainMenu().Enabled = SelectionListBox.SelectedItems.Count > 0
             ApplyMenuItem().Enabled = MainMenu().Enabled
         End If
     End Sub
@@ -47,7 +47,7 @@ Partial Public NotInheritable Class VarSelFrm
 
     Private Sub OnClearSelectionClick(ByVal sender As Object, ByVal e As EventArgs)
         If Not IsDisabled Then
-            GetSecondaryListBox().ClearSelected()
+            SecondaryListBox.ClearSelected()
         End If
     End Sub
 
@@ -67,13 +67,13 @@ Partial Public NotInheritable Class VarSelFrm
         Dim iIndex1 As Integer
         Dim brText As New SolidBrush(Color.Black)  ' Create brush object to draw text
         Dim fntItem As Font = e.Font
-        sText = CStr(GetSecondaryListBox().Items(e.Index))  'item text
+        sText = CStr(SecondaryListBox.Items(e.Index))  'item text
         Dim img As Image = Nothing
         Dim rect As Rectangle
         ' Keys sit one slot ahead of sheet columns, so a key at position 3 maps to sheet column 2.
         ' The same slot indexes SuffixTexts below, and the shown number is this column plus one.
         Dim iIndex As Integer = Array.IndexOf(ItemKeys, sText) - 1
-        iColIndex = GetTopItemIndex(GetSecondaryListBox())
+        iColIndex = GetTopItemIndex(SecondaryListBox)
         bSelected = (String.Compare(e.State.ToString, DrawItemState.Selected.ToString) > 0)
         Dim sngWidth As Single
         Dim sngLeft As Single
@@ -95,7 +95,7 @@ Partial Public NotInheritable Class VarSelFrm
             ' and neither IsDisabled nor IsUpdating is set. Otherwise this paint would fight a
             ' user's own sheet edits.
             If Not IsUpdating Then
-                If Not GetSelectionListBox().Focused And Not IsDisabled Then
+                If Not SelectionListBox.Focused And Not IsDisabled Then
                     If Not SelectionSheet.Models.Selection.IsSelected(0, iIndex) Then
                         ProcDataHelpers.SelectSheetRange(SelectionSheet, -1, iIndex, -1, 1)
                         ' A single selection is centred. With several, the view scrolls only as
@@ -103,10 +103,10 @@ Partial Public NotInheritable Class VarSelFrm
                         If SelectionSheet.Models.Selection.Count = 1 Then
                             ScrollToColumn(iIndex, HorizontalPosition.Center)
                         Else
-                            If iIndex - 1 < GetSpreadSheet().GetViewportLeftColumn(0) Then
+                            If iIndex - 1 < SpreadSheet.GetViewportLeftColumn(0) Then
                                 ScrollToColumn(iIndex - 1, HorizontalPosition.Left)
                             End If
-                            If iIndex + 2 > GetSpreadSheet().GetViewportRightColumn(0) Then
+                            If iIndex + 2 > SpreadSheet.GetViewportRightColumn(0) Then
                                 ScrollToColumn(iIndex + 1, HorizontalPosition.Right)
                             End If
                         End If
@@ -122,7 +122,7 @@ Partial Public NotInheritable Class VarSelFrm
 
         Else   'Not selected
 
-            If Not GetSelectionListBox().Focused And Not IsDisabled And Not IsUpdating Then
+            If Not SelectionListBox.Focused And Not IsDisabled And Not IsUpdating Then
                 If SelectionSheet.Models.Selection.IsSelected(0, iIndex) Then
                     SelectionSheet.Models.Selection.RemoveSelection(-1, iIndex, -1, 1)
                     ' Read by later paints and cleared on every selection change, so the
@@ -203,7 +203,7 @@ Partial Public NotInheritable Class VarSelFrm
 
                 ' The suffix starts where the measured name ends, and the remaining width shrinks
                 ' by the same amount.
-                sngSData = CreateGraphics().MeasureString(sName, GetSelectionListBox().Font).Width
+                sngSData = CreateGraphics().MeasureString(sName, SelectionListBox.Font).Width
 
                 If bSelected Then
                     If brText.Color = Color.Black Then
@@ -234,7 +234,7 @@ Partial Public NotInheritable Class VarSelFrm
 
         WasDeselected = False
         If Not IsDisabled And Not _isAddingVars Then
-            SyncSelectionModel(GetSecondaryListBox())
+            SyncSelectionModel(SecondaryListBox)
         End If
 
     End Sub
@@ -247,7 +247,7 @@ Partial Public NotInheritable Class VarSelFrm
 
     Private Sub OnClearListClick(ByVal sender As Object, ByVal e As EventArgs)
         If Not IsDisabled Then
-            GetSelectionListBox().ClearSelected()
+            SelectionListBox.ClearSelected()
         End If
     End Sub
 
@@ -265,27 +265,27 @@ Partial Public NotInheritable Class VarSelFrm
         Dim sS() As String
         Dim iFirst As Integer
 
-        iCount = GetSelectionListBox().SelectedIndices.Count
+        iCount = SelectionListBox.SelectedIndices.Count
         ' The array is 1-based and slot 0 is unused. With nothing selected, both loops are
         ' skipped.
         ReDim sS(0 To iCount)
         iFirst = 1
         For i = iFirst To iCount
-            sS(i) = CStr(GetSelectionListBox().SelectedItems.Item(i - 1))
+            sS(i) = CStr(SelectionListBox.SelectedItems.Item(i - 1))
         Next
 
 
         _showSelectedOnly = True
         ClearList()
-        GetSelectionListBox().BeginUpdate()
+        SelectionListBox.BeginUpdate()
         ' Detached so that re-adding each item does not run ListSelectionChanged, and the sheet
         ' sync, once per item. It is reattached before EndUpdate.
-        RemoveHandler GetSelectionListBox().SelectedIndexChanged, AddressOf ListSelectionChanged
+        RemoveHandler SelectionListBox.SelectedIndexChanged, AddressOf ListSelectionChanged
         For i = iFirst To iCount
-            GetSelectionListBox().SelectedItems.Add(sS(i))
+            SelectionListBox.SelectedItems.Add(sS(i))
         Next
-        AddHandler GetSelectionListBox().SelectedIndexChanged, AddressOf ListSelectionChanged
-        GetSelectionListBox().EndUpdate()
+        AddHandler SelectionListBox.SelectedIndexChanged, AddressOf ListSelectionChanged
+        SelectionListBox.EndUpdate()
 
         _showSelectedOnly = False
 
@@ -297,29 +297,29 @@ Partial Public NotInheritable Class VarSelFrm
         ' Raised during the move so paints and selection events do not push half-moved state into
         ' the sheet. It is lowered before the button states are recomputed.
         IsDisabled = True
-        Dim lst As ListBox = GetSecondaryListBox()
+        Dim lst As ListBox = SecondaryListBox
         ChartHelpers.MoveSelectedItems(lst, 2)
         ' The list must be a RENLEVO1.ListBoxNC, or this cast throws.
-        SetSecondaryListBox(CType(lst, RENLEVO1.ListBoxNC))
+        SecondaryListBox = CType(lst, RENLEVO1.ListBoxNC)
         IsDisabled = False
 
         UpdateButtonStates()
 
-        GetSecondaryListBox().TopIndex = GetSecondaryListBox().SelectedIndex
+        SecondaryListBox.TopIndex = SecondaryListBox.SelectedIndex
     End Sub
 
     Private Sub OnMoveOneClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         IsDisabled = True
-        Dim lst As ListBox = GetSecondaryListBox()
+        Dim lst As ListBox = SecondaryListBox
         ChartHelpers.MoveSelectedItems(lst, 1)
-        SetSecondaryListBox(CType(lst, RENLEVO1.ListBoxNC))
+        SecondaryListBox = CType(lst, RENLEVO1.ListBoxNC)
         IsDisabled = False
 
         UpdateButtonStates()
         ' The view is realigned only when the move reached the first row.
-        If GetSecondaryListBox().SelectedIndex = 0 Then
-            GetSecondaryListBox().TopIndex = GetSecondaryListBox().SelectedIndex
+        If SecondaryListBox.SelectedIndex = 0 Then
+            SecondaryListBox.TopIndex = SecondaryListBox.SelectedIndex
         End If
     End Sub
 
@@ -327,18 +327,18 @@ Partial Public NotInheritable Class VarSelFrm
 
         IsDisabled = True
         Dim iInd As Integer
-        Dim lst As ListBox = GetSecondaryListBox()
+        Dim lst As ListBox = SecondaryListBox
         ChartHelpers.MoveSelectedItems(lst, 0)
-        SetSecondaryListBox(CType(lst, RENLEVO1.ListBoxNC))
+        SecondaryListBox = CType(lst, RENLEVO1.ListBoxNC)
         IsDisabled = False
 
         UpdateButtonStates()
 
         ' If any selected item now sits in the last row, the view scrolls so the first selected
         ' item is the top row.
-        For Each iInd In GetSecondaryListBox().SelectedIndices
-            If iInd = GetSecondaryListBox().Items.Count - 1 Then
-                GetSecondaryListBox().TopIndex = GetSecondaryListBox().SelectedIndex
+        For Each iInd In SecondaryListBox.SelectedIndices
+            If iInd = SecondaryListBox.Items.Count - 1 Then
+                SecondaryListBox.TopIndex = SecondaryListBox.SelectedIndex
             End If
         Next
     End Sub
@@ -346,13 +346,13 @@ Partial Public NotInheritable Class VarSelFrm
     Private Sub OnMoveTopClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         IsDisabled = True
-        Dim lst As ListBox = GetSecondaryListBox()
+        Dim lst As ListBox = SecondaryListBox
         ChartHelpers.MoveSelectedItems(lst, 3)
-        SetSecondaryListBox(CType(lst, RENLEVO1.ListBoxNC))
+        SecondaryListBox = CType(lst, RENLEVO1.ListBoxNC)
         IsDisabled = False
 
         UpdateButtonStates()
-        GetSecondaryListBox().TopIndex = GetSecondaryListBox().SelectedIndex
+        SecondaryListBox.TopIndex = SecondaryListBox.SelectedIndex
     End Sub
 
     Private Sub OnToolbarApply(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -384,7 +384,7 @@ Partial Public NotInheritable Class VarSelFrm
     Private Sub OnClearFilterClick(ByVal sender As Object, ByVal e As System.EventArgs)
 
         If _isPreviewOpen Then
-            GetSelectionListBox().SelectedItems.Clear()
+            SelectionListBox.SelectedItems.Clear()
             LastDisplayedItem = ""
         End If
     End Sub
@@ -398,7 +398,7 @@ Partial Public NotInheritable Class VarSelFrm
 
         If Not IsUpdating Then
             If _isInitialized Then
-                GetExitMenuItem().Visible = False
+                ExitMenuItem.Visible = False
                 If _hasFilters Then
                     OpenMenuItem.Checked = _canUndo
                 Else
@@ -406,10 +406,10 @@ Partial Public NotInheritable Class VarSelFrm
                 End If
             Else
                 OpenMenuItem.Visible = False
-                GetExitMenuItem().Checked = Not _canRedo
+                ExitMenuItem.Checked = Not _canRedo
             End If
         Else
-            GetExitMenuItem().Visible = False
+            ExitMenuItem.Visible = False
             OpenMenuItem.Visible = False
         End If
         If IsInitialized Then
@@ -438,7 +438,7 @@ Partial Public NotInheritable Class VarSelFrm
         sName = CType(sender, ToolStripMenuItem).Name
 
         ' Items are matched by Name, so each name must be unique. The first match wins.
-        If sName = GetExitMenuItem().Name Then
+        If sName = ExitMenuItem.Name Then
             _canRedo = Not _canRedo
             RefreshVarList(True)
         ElseIf sName = OpenMenuItem.Name Then
@@ -452,12 +452,12 @@ Partial Public NotInheritable Class VarSelFrm
             ' Header row 0 of the sheet is visible only while editing is allowed, in step with the
             ' numbers drawn in the list.
             SelectionSheet.ColumnHeader.Rows(0).Visible = GlobalSettings.AllowEditing
-            GetSelectionListBox().Refresh()
-            GetSecondaryListBox().Refresh()
+            SelectionListBox.Refresh()
+            SecondaryListBox.Refresh()
         ElseIf sName = PrintMenuItem.Name Then
             ShowSuffix = Not ShowSuffix
-            GetSelectionListBox().Refresh()
-            GetSecondaryListBox().Refresh()
+            SelectionListBox.Refresh()
+            SecondaryListBox.Refresh()
         ElseIf sName = CloseMenuItem.Name Then
             GlobalSettings.UseThousandSeparator = False
             RefreshVarList(True)
@@ -471,14 +471,14 @@ Partial Public NotInheritable Class VarSelFrm
 
     Private Sub UpdateButtonStates(ByVal sender As Object, ByVal e As EventArgs)
 
-        With GetSecondaryListBox()
-            GetPrintMenuItem().Enabled = .SelectedItems.Count > 0
-            GetSaveMenuItem().Enabled = .SelectedItems.Count > 0
-            GetOpenMenuItem().Enabled = .SelectedItems.Count > 0
-            GetCloseMenuItem().Enabled = .SelectedItems.Count > 0
+        With SecondaryListBox
+            PrintMenuItem.Enabled = .SelectedItems.Count > 0
+            SaveMenuItem.Enabled = .SelectedItems.Count > 0
+            OpenMenuItem.Enabled = .SelectedItems.Count > 0
+            CloseMenuItem.Enabled = .SelectedItems.Count > 0
             ' Select-all is disabled when every item is already selected, and also when the list
             ' is empty.
-            GetExportMenuItem().Enabled = Not (.SelectedItems.Count = .Items.Count)
+            ExportMenuItem.Enabled = Not (.SelectedItems.Count = .Items.Count)
         End With
     End Sub
 
@@ -489,14 +489,14 @@ Partial Public NotInheritable Class VarSelFrm
         Dim sItem As String
         Dim sName As String = CType(sender, ToolStripMenuItem).Name
 
-        If sName = GetExportMenuItem().Name Then
+        If sName = ExportMenuItem.Name Then
             SelectAllItems()
             ' Lets pending paints run first, because painting a selected item adds its column to
             ' the sheet. Clearing afterwards leaves only the columns picked below.
             Application.DoEvents()
             SelectionSheet.Models.Selection.ClearSelection()
             Application.DoEvents()
-            With GetSecondaryListBox()
+            With SecondaryListBox
                 If .Items.Count > 0 Then
                     iIndex = Array.IndexOf(ItemKeys, .Items(0)) - 1
                     ScrollToColumn(iIndex, HorizontalPosition.Left)
@@ -516,18 +516,18 @@ Partial Public NotInheritable Class VarSelFrm
                 End If
             End With
             UpdateButtonStates()
-        ElseIf sName = GetPrintMenuItem().Name Then
+        ElseIf sName = PrintMenuItem.Name Then
             RemoveSelected()
-        ElseIf sName = GetSaveMenuItem().Name Then
+        ElseIf sName = SaveMenuItem.Name Then
             ClearList()
-            GetSelectionListBox().Focus()
-        ElseIf sName = GetOpenMenuItem().Name Then
+            SelectionListBox.Focus()
+        ElseIf sName = OpenMenuItem.Name Then
             ' Set during the sort so repaints do not reselect sheet columns.
             IsDisabled = True
             SortItems(False)
             IsDisabled = False
             UpdateButtonStates()
-        ElseIf sName = GetCloseMenuItem().Name Then
+        ElseIf sName = CloseMenuItem.Name Then
             IsDisabled = True
             SortItems(True)
             IsDisabled = False

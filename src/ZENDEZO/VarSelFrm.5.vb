@@ -19,8 +19,8 @@ Partial Public NotInheritable Class VarSelFrm
 
 			HelpMenuItem.Checked = GlobalSettings.ShowZeroValues
 
-			GetSecondaryMenuItem().Text = StringTable.ReadString(493000)
-			GetTertiaryMenuItem().Text = StringTable.ReadString(493069)
+			SecondaryMenuItem.Text = StringTable.ReadString(493000)
+			TertiaryMenuItem.Text = StringTable.ReadString(493069)
 
 		Else
 			'menu items only had text and not checkbox and are always off, and so invisible
@@ -28,13 +28,13 @@ Partial Public NotInheritable Class VarSelFrm
 			HelpMenuItem.Text = ""
 			ZoomMenuItem.Visible = False
 			HelpMenuItem.Visible = False
-			GetPrimarySeparator().Visible = False
-			GetSecondaryMenuItem().Text = StringTable.ReadString(493136)
-			GetTertiaryMenuItem().Text = StringTable.ReadString(493187)
+			PrimarySeparator.Visible = False
+			SecondaryMenuItem.Text = StringTable.ReadString(493136)
+			TertiaryMenuItem.Text = StringTable.ReadString(493187)
 		End If
 		' These two check marks are always opposite.
-		GetSecondaryMenuItem().Checked = Not _allowCheckAll
-		GetTertiaryMenuItem().Checked = _allowCheckAll
+		SecondaryMenuItem.Checked = Not _allowCheckAll
+		TertiaryMenuItem.Checked = _allowCheckAll
 
 	End Sub
 	'Changes the selected view option
@@ -46,32 +46,32 @@ Partial Public NotInheritable Class VarSelFrm
 			GlobalSettings.ShowZeroValues = False
 		ElseIf vname = HelpMenuItem.Name Then
 			GlobalSettings.ShowZeroValues = True
-		ElseIf vname = GetSecondaryMenuItem().Name Then
+		ElseIf vname = SecondaryMenuItem.Name Then
 			_allowCheckAll = False
 			' The list is redrawn so the new mode shows at once.
-			GetSecondaryListBox().Refresh()
-		ElseIf vname = GetTertiaryMenuItem().Name Then
+			SecondaryListBox.Refresh()
+		ElseIf vname = TertiaryMenuItem.Name Then
 			_allowCheckAll = True
-			GetSecondaryListBox().Refresh()
+			SecondaryListBox.Refresh()
 		End If
 	End Sub
 
 	Private Sub OnSelectAllClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
-		Dim button As ButtonNC = GetFirstButton()
-		Dim panel As PanelCurvedNC = GetSecondaryCurvedPanel()
+		Dim button As ButtonNC = FirstButton
+		Dim panel As PanelCurvedNC = SecondaryCurvedPanel
 		' The styled controls are written back through the setters. Select and deselect handlers
 		' differ only in the flag.
 		ApplyToggleStyle(button, panel, True)
-		SetSecondaryCurvedPanel(panel)
-		SetFirstButton(button)
+		SecondaryCurvedPanel = panel
+		FirstButton = button
 	End Sub
 
 	Private Sub OnDeselectAllClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
-		Dim button As ButtonNC = GetFirstButton()
-		Dim panel As PanelCurvedNC = GetSecondaryCurvedPanel()
+		Dim button As ButtonNC = FirstButton
+		Dim panel As PanelCurvedNC = SecondaryCurvedPanel
 		ApplyToggleStyle(button, panel, False)
-		SetSecondaryCurvedPanel(panel)
-		SetFirstButton(button)
+		SecondaryCurvedPanel = panel
+		FirstButton = button
 	End Sub
 
 	Private Sub OnDeselectMouseClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
@@ -90,19 +90,19 @@ Partial Public NotInheritable Class VarSelFrm
 	End Sub
 
 	Private Sub OnSelectAllTargetClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
-		Dim button As ButtonNC = GetSecondButton()
-		Dim panel As PanelCurvedNC = GetCurvedPanel()
+		Dim button As ButtonNC = SecondButton
+		Dim panel As PanelCurvedNC = CurvedPanel
 		ApplyToggleStyle(button, panel, True)
-		SetCurvedPanel(panel)
-		SetSecondButton(button)
+		CurvedPanel = panel
+		SecondButton = button
 	End Sub
 
 	Private Sub OnDeselectAllTargetClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
-		Dim button As ButtonNC = GetSecondButton()
-		Dim panel As PanelCurvedNC = GetCurvedPanel()
+		Dim button As ButtonNC = SecondButton
+		Dim panel As PanelCurvedNC = CurvedPanel
 		ApplyToggleStyle(button, panel, False)
-		SetCurvedPanel(panel)
-		SetSecondButton(button)
+		CurvedPanel = panel
+		SecondButton = button
 	End Sub
 
 	Private Sub OnSelectMouseClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
@@ -123,18 +123,18 @@ Partial Public NotInheritable Class VarSelFrm
 	Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
 		'Check to see if the delete key was pressed then call the unselect routine
 
-		If GetSecondaryListBox().Focused Then
+		If SecondaryListBox.Focused Then
 			If keyData = Keys.Delete Then
 				RemoveSelected()
 				' Focus is put back on the list after removal so further Delete presses keep
 				' working.
-				Dim focusRetVal As Boolean = GetSecondaryListBox().Focus()
+				Dim focusRetVal As Boolean = SecondaryListBox.Focus()
 				Return True
 			Else
 				'Call base class version of key down event
 				Return MyBase.ProcessCmdKey(msg, keyData)
 			End If
-		ElseIf GetSelectionListBox().Focused Then
+		ElseIf SelectionListBox.Focused Then
 			If keyData = Keys.Space Then
 				' Space acts differently depending on whether the form is initialized.
 				If IsInitialized Then
@@ -159,14 +159,14 @@ Partial Public NotInheritable Class VarSelFrm
 		Dim ActionMap As ActionMap
 		Dim userVarcnt As Integer
 
-		Dim spread As FpSpread = GetSpreadSheet()
+		Dim spread As FpSpread = SpreadSheet
 		ProcDataHelpers.ConfigureSpread(spread, False, True, True)
-		SetSpreadSheet(spread)
-		ActionMap = GetSpreadSheet().GetActionMap
+		SpreadSheet = spread
+		ActionMap = SpreadSheet.GetActionMap
 		ActionMap.Remove(StringTable.ReadString(493240))
 		'Set selection block options
-		GetSpreadSheet().SelectionBlockOptions = SelectionBlockOptions.None
-		GetSpreadSheet().SetCursor(CursorType.ColumnResize, System.Windows.Forms.Cursors.Default)
+		SpreadSheet.SelectionBlockOptions = SelectionBlockOptions.None
+		SpreadSheet.SetCursor(CursorType.ColumnResize, System.Windows.Forms.Cursors.Default)
 
 		ProcDataHelpers.ConfigureSheetView(SelectionSheet)
 
@@ -272,7 +272,7 @@ Partial Public NotInheritable Class VarSelFrm
 	Private Sub ScrollToColumn(ByVal columnNumber As Integer, ByVal Position As HorizontalPosition)
 		' No scrolling while only selected columns are shown.
 		If _showSelectedOnly Then Exit Sub
-		GetSpreadSheet().ShowColumn(0, columnNumber, Position)
+		SpreadSheet.ShowColumn(0, columnNumber, Position)
 	End Sub
 
 
@@ -332,7 +332,7 @@ Partial Public NotInheritable Class VarSelFrm
 
 		Dim varcnt As Integer
 		Dim xvar As Integer
-		varcnt = GetSelectionListBox().SelectedItems.Count
+		varcnt = SelectionListBox.SelectedItems.Count
 
 		' The array has varcnt + 1 slots, and the extra slot stays 0.
 		ReDim indexes(varcnt)
@@ -341,12 +341,12 @@ Partial Public NotInheritable Class VarSelFrm
 		Dim xObs As Integer
 		If Not GlobalSettings.UseThousandSeparator Then
 			For xvar = 0 To varcnt - 1
-				indexes(xvar) = GetSelectionListBox().SelectedIndices(xvar)
+				indexes(xvar) = SelectionListBox.SelectedIndices(xvar)
 			Next
 		Else
 			For ctr = 0 To varcnt - 1
 				For xObs = 1 To ColumnTotal
-					varName = GetSelectionListBox().SelectedItems(ctr)
+					varName = SelectionListBox.SelectedItems(ctr)
 					varName = Replace(CStr(varName), StringTable.ReadString(195739), "")
 					' Names are compared without case against the 1-based CleanNames. A match
 					' stores a zero-based column, and a selected item that matches no name leaves
@@ -384,9 +384,9 @@ Partial Public NotInheritable Class VarSelFrm
 		Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
 		SetVarListBoxViewState(GlobalSettings.UseThousandSeparator, _canRedo, _canUndo, _isFiltering)
 		If refreshList Then
-			GetSecondaryListBox().ClearSelected()
+			SecondaryListBox.ClearSelected()
 		End If
-		SyncSelectionModel(GetSelectionListBox())
+		SyncSelectionModel(SelectionListBox)
 
 		Me.Cursor = System.Windows.Forms.Cursors.Default
 		_isAddingVars = False

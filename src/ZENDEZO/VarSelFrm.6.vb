@@ -12,7 +12,7 @@ Partial Public NotInheritable Class VarSelFrm
         Dim SelNam As String
         Dim CurKeyItem As Integer = 0
 
-        If GetSelectionListBox().SelectedIndex = -1 Then Exit Sub
+        If SelectionListBox.SelectedIndex = -1 Then Exit Sub
 
         Cursor = Cursors.WaitCursor
         Me.IsDisabled = True
@@ -22,46 +22,46 @@ Partial Public NotInheritable Class VarSelFrm
         If VarFunc = AddMode.Text Then
             ' Text mode inserts at the current position in the secondary list. Other modes keep 0,
             ' so Numeric inserts at the top and Mixed appends at the end.
-            If GetSecondaryListBox().SelectedItems.Count > 0 Then
-                CurKeyItem = GetSecondaryListBox().SelectedIndex
+            If SecondaryListBox.SelectedItems.Count > 0 Then
+                CurKeyItem = SecondaryListBox.SelectedIndex
             End If
         End If
 
-        GetSecondaryListBox().BeginUpdate()
-        GetSecondaryListBox().SelectedItems.Clear()
+        SecondaryListBox.BeginUpdate()
+        SecondaryListBox.SelectedItems.Clear()
 
         ' Without this, each added selection would raise OnReloadClick. It must be re-added at the
         ' end of the loop.
-        RemoveHandler GetSecondaryListBox().SelectedIndexChanged, AddressOf OnReloadClick
+        RemoveHandler SecondaryListBox.SelectedIndexChanged, AddressOf OnReloadClick
         '--------------------------------------------------------------------------------------
         'Now step through variable list and select desired variables
         '--------------------------------------------------------------------------------------
-        For Each SelNam In GetSelectionListBox().SelectedItems
+        For Each SelNam In SelectionListBox.SelectedItems
             ' Variables already in the secondary list are skipped.
-            If GetSecondaryListBox().Items.Contains(SelNam) = False _
+            If SecondaryListBox.Items.Contains(SelNam) = False _
             Then
                 Select Case VarFunc
 
                     'Add just these chosen variables
                     '-------------------------------
                     Case AddMode.Numeric, AddMode.Text
-                        GetSecondaryListBox().Items.Insert(CurKeyItem, SelNam)
+                        SecondaryListBox.Items.Insert(CurKeyItem, SelNam)
                         ' Keeps several new items in their selection order. Example: inserting A
                         ' and B at 2 puts A at 2 and B at 3.
                         CurKeyItem += 1
-                        GetSecondaryListBox().SelectedItems.Add(SelNam)
+                        SecondaryListBox.SelectedItems.Add(SelNam)
 
                     'Add all these variables
                     '-----------------------
                     Case AddMode.Mixed
-                        I = GetSecondaryListBox().Items.Add(SelNam)
-                        GetSecondaryListBox().SelectedItems.Add(SelNam)
+                        I = SecondaryListBox.Items.Add(SelNam)
+                        SecondaryListBox.SelectedItems.Add(SelNam)
                 End Select
             End If
         Next SelNam
 
-        AddHandler GetSecondaryListBox().SelectedIndexChanged, AddressOf OnReloadClick
-        GetSecondaryListBox().EndUpdate()
+        AddHandler SecondaryListBox.SelectedIndexChanged, AddressOf OnReloadClick
+        SecondaryListBox.EndUpdate()
 
         If _isFiltering Then
             RefreshVarList(False)
@@ -70,7 +70,7 @@ Partial Public NotInheritable Class VarSelFrm
         ' Cleared before UpdateButtonStates, which does nothing while IsDisabled is set.
         IsDisabled = False
 
-        GetSecondaryListBox().Focus()
+        SecondaryListBox.Focus()
 
         Me.UpdateButtonLayout()
         Me.UpdateButtonStates()
@@ -82,7 +82,7 @@ Partial Public NotInheritable Class VarSelFrm
     ''' </summary>
     ''' <remarks></remarks>
     Private Sub SelectAllItems()
-        Dim vList As ListBoxNC = GetSecondaryListBox()
+        Dim vList As ListBoxNC = SecondaryListBox
         Cursor = Cursors.WaitCursor
 
         vList.Focus()
@@ -112,14 +112,14 @@ Partial Public NotInheritable Class VarSelFrm
     Private Sub SyncSelectionModel(ByVal VarListBox As ListBox)
 
         ' Runs only when the counts differ and no update is in progress.
-        If Not VarListBox.SelectedItems.Count = get_SelectionSheet().Models.Selection.Count _
+        If Not VarListBox.SelectedItems.Count = SelectionSheet.Models.Selection.Count _
         And IsUpdating = False Then
             Dim I As Integer
-            For I = 1 To get_SelectionSheet().Columns.Count
-                If get_SelectionSheet().Models.Selection.IsSelected(0, I - 1) Then
+            For I = 1 To SelectionSheet.Columns.Count
+                If SelectionSheet.Models.Selection.IsSelected(0, I - 1) Then
                     ' Sheet column I - 1 matches ItemKeys(I), because ItemKeys is 1-based.
                     If Not VarListBox.SelectedItems.Contains(ItemKeys(I)) Then
-                        get_SelectionSheet().Models.Selection.RemoveSelection(-1, I - 1, -1, 1)
+                        SelectionSheet.Models.Selection.RemoveSelection(-1, I - 1, -1, 1)
                     End If
                 End If
             Next
@@ -133,34 +133,34 @@ Partial Public NotInheritable Class VarSelFrm
         Dim CanSelect As Boolean = False
         Dim HasSelection As Boolean = False
 
-        If GetSecondaryListBox().Items.Count > 0 Then
+        If SecondaryListBox.Items.Count > 0 Then
             ' Adding is possible only if some selected variable is not yet in the secondary list.
             ' When that list is empty, any selection is enough.
-            For Each SelNam As String In GetSelectionListBox().SelectedItems
-                If Not GetSecondaryListBox().Items.Contains(SelNam) Then
+            For Each SelNam As String In SelectionListBox.SelectedItems
+                If Not SecondaryListBox.Items.Contains(SelNam) Then
                     CanSelect = True
                     Exit For
                 End If
             Next
-        ElseIf GetSelectionListBox().SelectedItems.Count > 0 Then
+        ElseIf SelectionListBox.SelectedItems.Count > 0 Then
             CanSelect = True
         End If
 
-        If GetSelectionListBox().SelectedItems.Count > 0 Then
+        If SelectionListBox.SelectedItems.Count > 0 Then
             HasSelection = True
         End If
 
-        GetCloseButton().Enabled = CanSelect
+        CloseButton.Enabled = CanSelect
         SelectButton().Enabled = HasSelection
 
         ' With items present both buttons are stacked around the footer's middle. Otherwise only
         ' the close button shows, centred.
-        If GetSecondaryListBox().Items.Count > 0 Then
-            GetCloseButton().Top = CInt(get_FooterPanel().Height / 2 - GetCloseButton().Height - ImageFactory.Get(2))
-            SelectButton().Top = GetCloseButton().Top + GetCloseButton().Height + ImageFactory.Get(4)
+        If SecondaryListBox.Items.Count > 0 Then
+            CloseButton.Top = CInt(FooterPanel.Height / 2 - CloseButton.Height - ImageFactory.Get(2))
+            SelectButton().Top = CloseButton.Top + CloseButton.Height + ImageFactory.Get(4)
             SelectButton().Visible = True
         Else
-            GetCloseButton().Top = CInt((get_FooterPanel().Height - GetCloseButton().Height) / 2)
+            CloseButton.Top = CInt((FooterPanel.Height - CloseButton.Height) / 2)
             SelectButton().Visible = False
         End If
 
@@ -180,18 +180,18 @@ Partial Public NotInheritable Class VarSelFrm
         Dim TooManyVarsDeselected As Boolean
         Dim SelectAllEnable As Boolean
 
-        Dim lstVariables = GetSecondaryListBox()
+        Dim lstVariables = SecondaryListBox
 
         ' Apply needs at least one chosen variable.
-        get_ApplyButton().Enabled = (lstVariables.Items.Count <> 0)
+        ApplyButton.Enabled = (lstVariables.Items.Count <> 0)
 
         If lstVariables.Items.Count = 0 _
         Or lstVariables.SelectedItems.Count = 0 Then
-            get_CancelButton().Enabled = False
-            get_ResetButton().Enabled = False
-            get_HelpButton().Enabled = False
-            get_BackButton().Enabled = False
-            get_NextButton().Enabled = False
+            CancelButton.Enabled = False
+            ResetButton.Enabled = False
+            HelpButton.Enabled = False
+            BackButton.Enabled = False
+            NextButton.Enabled = False
         Else
             '------------------------------------------------------------------
             'Verify SELECT buttons are enabled.  Watch out for circular logic
@@ -208,29 +208,29 @@ Partial Public NotInheritable Class VarSelFrm
             ' A focused button that is about to be disabled would strand the focus, so focus moves
             ' to a button of the other pair.
             If Not SelectAllEnable Then
-                If get_CancelButton().Focused Or get_ResetButton().Focused Then
+                If CancelButton.Focused Or ResetButton.Focused Then
                     TooManyVarsSelected = True
                 End If
             End If
 
             If Not DeselectAllEnable Then
-                If get_HelpButton().Focused Or get_BackButton().Focused Then
+                If HelpButton.Focused Or BackButton.Focused Then
                     TooManyVarsDeselected = True
                 End If
             End If
 
-            get_CancelButton().Enabled = SelectAllEnable
-            get_ResetButton().Enabled = SelectAllEnable
+            CancelButton.Enabled = SelectAllEnable
+            ResetButton.Enabled = SelectAllEnable
 
-            get_HelpButton().Enabled = DeselectAllEnable
-            get_BackButton().Enabled = DeselectAllEnable
+            HelpButton.Enabled = DeselectAllEnable
+            BackButton.Enabled = DeselectAllEnable
 
-            get_NextButton().Enabled = True
+            NextButton.Enabled = True
 
             If TooManyVarsSelected Then
-                get_HelpButton().Focus()
+                HelpButton.Focus()
             ElseIf TooManyVarsDeselected Then
-                get_CancelButton().Focus()
+                CancelButton.Focus()
             End If
         End If
 
@@ -255,34 +255,34 @@ Partial Public NotInheritable Class VarSelFrm
         Dim NumSelected As Integer
         Dim Y As Object
 
-        NumSelected = GetSelectionListBox().SelectedItems.Count
+        NumSelected = SelectionListBox.SelectedItems.Count
         ' 1-based copy of the selection, taken before Items.Clear drops it.
         ReDim VarListSelectedArray(NumSelected)
         Kount = 1
 
         'Save currently selected variables in the array, VarListSelectedArray
-        For Each V In GetSelectionListBox().SelectedItems
+        For Each V In SelectionListBox.SelectedItems
             VarListSelectedArray(Kount) = V
             Kount = Kount + 1
         Next V
 
-        GetSelectionListBox().Items.Clear()
+        SelectionListBox.Items.Clear()
         ' _canUndo is passed as IsLabel, which picks the contains-string branch when HideEmpty is
         ' off.
         FilterItems(Sorted, HideEmpty, _canUndo, HideSelected)
 
-        GetSelectionListBox().BeginUpdate()
-        Dim VarListBox As ListBox = GetSelectionListBox()
+        SelectionListBox.BeginUpdate()
+        Dim VarListBox As ListBox = SelectionListBox
         ChartHelpers.AddItemsToListBox(VarListBox, _varHistory, 1, _initialWidth)
-        SetSelectionListBox(CType(VarListBox, ListBoxNC))
+        SelectionListBox = CType(VarListBox, ListBoxNC)
 
         If NumSelected > 0 Then
             For Each Y In VarListSelectedArray
-                GetSelectionListBox().SelectedItems.Add(Y)
+                SelectionListBox.SelectedItems.Add(Y)
             Next
         End If
 
-        GetSelectionListBox().EndUpdate()
+        SelectionListBox.EndUpdate()
         _showColumnNumbers = False
 
         RecalculatePaging(False)
@@ -356,7 +356,7 @@ Partial Public NotInheritable Class VarSelFrm
             For n = 1 To NumHideEmptyVars
                 ' Drops entries already in the secondary list, so a variable is never offered
                 ' twice.
-                If Not GetSecondaryListBox().Items.Contains(HideEmptyNewDescriptions(n)) Then
+                If Not SecondaryListBox.Items.Contains(HideEmptyNewDescriptions(n)) Then
 
                     _initialWidth = _initialWidth + 1
                     _varHistory(_initialWidth) = HideEmptyNewDescriptions(n)
@@ -375,7 +375,7 @@ Partial Public NotInheritable Class VarSelFrm
         _sortMode = Me.ColumnTotal
         ' Width of the table string followed by the total count, e.g. with ColumnTotal 120 the
         ' text ends in "120".
-        SecondLineOffset = Me.CreateGraphics.MeasureString(StringTable.ReadString(50523) & _moveStep, GetSelectionListBox().Font).Width
+        SecondLineOffset = Me.CreateGraphics.MeasureString(StringTable.ReadString(50523) & _moveStep, SelectionListBox.Font).Width
         Me.SubLineOffset = SecondLineOffset
     End Sub
 
@@ -393,7 +393,7 @@ Partial Public NotInheritable Class VarSelFrm
         Dim Q As Integer
         Dim Item As String
 
-        With GetSecondaryListBox()
+        With SecondaryListBox
             .BeginUpdate()
 
             ItemCount = .Items.Count
@@ -462,7 +462,7 @@ Partial Public NotInheritable Class VarSelFrm
         Dim ColumnsShown As Integer
         Dim ItemCount As Integer
 
-        With GetSelectionListBox()
+        With SelectionListBox
             ItemCount = .Items.Count
             ClientHeight = .DisplayRectangle.Height
             ClientWidth = .DisplayRectangle.Width
@@ -473,16 +473,16 @@ Partial Public NotInheritable Class VarSelFrm
             ColumnsNeeded = CInt(Math.Ceiling(ItemCount / RowsPerColumn))
             ColumnsShown = Math.Min(_columnCount, ColumnsNeeded)
 
-            Dim VarListBox As ListBox = GetSelectionListBox()
+            Dim VarListBox As ListBox = SelectionListBox
             ChartHelpers.SetMultiColumnCount(VarListBox, ColumnsShown)
-            SetSelectionListBox(CType(VarListBox, ListBoxNC))
+            SelectionListBox = CType(VarListBox, ListBoxNC)
 
             ' Fewer-columns entries need more than one column in use. More-columns entries need
             ' the count below the cap of 15 and some needed columns not yet shown.
-            GetFileMenuStrip().Enabled = _columnCount > 1 And ColumnsNeeded > 1
-            GetEditMenuStrip().Enabled = _columnCount < 15 And ColumnsShown < ColumnsNeeded
-            GetHelpMenuItem().Enabled = _columnCount > 1 And ColumnsNeeded > 1
-            GetViewMenuItem().Enabled = _columnCount < 15 And ColumnsShown < ColumnsNeeded
+            FileMenuStrip.Enabled = _columnCount > 1 And ColumnsNeeded > 1
+            EditMenuStrip.Enabled = _columnCount < 15 And ColumnsShown < ColumnsNeeded
+            HelpMenuItem.Enabled = _columnCount > 1 And ColumnsNeeded > 1
+            ViewMenuItem.Enabled = _columnCount < 15 And ColumnsShown < ColumnsNeeded
 
             ' Shrinks the stored count so it never exceeds what the current item count can fill.
             If LimitColumns AndAlso _columnCount > ColumnsShown Then
@@ -522,11 +522,11 @@ Partial Public NotInheritable Class VarSelFrm
     Private Sub SetPanelCollapsed(ByVal ShowPanel As Boolean)
         ' _isSorted records the panel state that ApplyToggleStyle reads to choose its icon.
         _isSorted = ShowPanel
-        GetMainSplitContainer().Panel2Collapsed = Not ShowPanel
-        GetMainPanel().Visible = Not ShowPanel
-        GetCurvedPanel().Visible = Not ShowPanel
-        GetFirstButton().Image = ImageFactory.ScaleImage(ImageResources.Panel_Expand_Dark, 1, True)
-        GetSecondButton().Image = ImageFactory.ScaleImage(ImageResources.Panel_Collapse_Dark, 1, True)
+        MainSplitContainer.Panel2Collapsed = Not ShowPanel
+        MainPanel.Visible = Not ShowPanel
+        CurvedPanel.Visible = Not ShowPanel
+        FirstButton.Image = ImageFactory.ScaleImage(ImageResources.Panel_Expand_Dark, 1, True)
+        SecondButton.Image = ImageFactory.ScaleImage(ImageResources.Panel_Collapse_Dark, 1, True)
     End Sub
 #End Region
 

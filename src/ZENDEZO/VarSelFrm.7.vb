@@ -83,8 +83,8 @@ Partial Public NotInheritable Class VarSelFrm
                 End If
                 ' Each BeginUpdate is paired with an EndUpdate after the loop, so redraw is held
                 ' back while items are added.
-                GetSecondaryListBox().BeginUpdate()
-                GetSelectionListBox().BeginUpdate()
+                SecondaryListBox.BeginUpdate()
+                SelectionListBox.BeginUpdate()
                 For L = 1 To I
                     FilterString = Trim(Temp1(L))
                     If FilterString <> "" Then
@@ -126,7 +126,7 @@ Partial Public NotInheritable Class VarSelFrm
                             E = 0
                         End If
                         If IsInitialized Then
-                            With GetSecondaryListBox()
+                            With SecondaryListBox
                                 If B >= 1 And B <= ColumnTotal Then
                                     ' A range is expanded only when it ascends and ends within
                                     ' ColumnTotal. For example, with ColumnTotal = 4, a range 3 to
@@ -142,7 +142,7 @@ Partial Public NotInheritable Class VarSelFrm
                                 End If
                             End With
                         Else
-                            With GetSelectionListBox()
+                            With SelectionListBox
                                 If B > 0 Then
                                     LastDisplayedItem = ItemKeys(B)
                                     .SelectedItems.Add(LastDisplayedItem)
@@ -157,8 +157,8 @@ Partial Public NotInheritable Class VarSelFrm
                         End If
                     End If
                 Next L
-                GetSecondaryListBox().EndUpdate()
-                GetSelectionListBox().EndUpdate()
+                SecondaryListBox.EndUpdate()
+                SelectionListBox.EndUpdate()
             End If
         End If
         Cursor.Current = Cursors.Default
@@ -175,9 +175,9 @@ Partial Public NotInheritable Class VarSelFrm
         End If
         Dim tmp As String
         If IsInitialized Then
-            NumSel = GetSecondaryListBox().Items.Count
+            NumSel = SecondaryListBox.Items.Count
             ReDim Temp(NumSel)
-            For Each tmp In GetSecondaryListBox().Items
+            For Each tmp In SecondaryListBox.Items
                 ' IndexOf is one higher than the column number, because ItemKeys is used from
                 ' index 1. Only slots 0 to NumSel - 1 are filled.
                 Temp(I) = Array.IndexOf(ItemKeys, tmp) - 1
@@ -251,11 +251,11 @@ Partial Public NotInheritable Class VarSelFrm
     Private Sub FocusSelected()
         AddSelectedItems(AddMode.Mixed)
         Dim ColIndex As Integer
-        With GetSecondaryListBox()
+        With SecondaryListBox
             If _isFiltering Then
                 RecalculatePaging(False)
             End If
-            GetSelectionListBox().Refresh()
+            SelectionListBox.Refresh()
             ' This scrolls the first selected item to the top. DoEvents lets the repaints happen
             ' before focus moves.
             .TopIndex = .SelectedIndex
@@ -278,7 +278,7 @@ Partial Public NotInheritable Class VarSelFrm
     Private Sub RemoveSelected()
         Dim Index As Integer
         Dim MyIndex As Integer
-        With GetSecondaryListBox()
+        With SecondaryListBox
             IsDisabled = True
             Me.Cursor = Cursors.WaitCursor
             .BeginUpdate()
@@ -295,9 +295,9 @@ Partial Public NotInheritable Class VarSelFrm
             If _isFiltering Then
                 ' RefreshVarList can move the selection list, so its scroll position is saved and
                 ' restored around the call.
-                MyIndex = GetSelectionListBox().TopIndex
+                MyIndex = SelectionListBox.TopIndex
                 RefreshVarList(True)
-                GetSelectionListBox().TopIndex = MyIndex
+                SelectionListBox.TopIndex = MyIndex
             End If
             IsDisabled = False
             Me.Cursor = Cursors.WaitCursor
@@ -311,7 +311,7 @@ Partial Public NotInheritable Class VarSelFrm
                     Me.ResetButton.Enabled = False
                     Me.BackButton.Enabled = False
                     Dim boolTemp As Boolean
-                    boolTemp = GetSelectionListBox().Focus()
+                    boolTemp = SelectionListBox.Focus()
                 Else
                     ' The old position is clamped to the new last item. For example, removing the
                     ' last 2 of 5 items with Index = 3 selects index 2.
@@ -331,13 +331,13 @@ Partial Public NotInheritable Class VarSelFrm
         End If
         UpdateButtonLayout()
         UpdateButtonStates()
-        GetSelectionListBox().Refresh()
+        SelectionListBox.Refresh()
 
         Me.Cursor = Cursors.Default
     End Sub
 
     Private Sub ClearList()
-        With GetSecondaryListBox()
+        With SecondaryListBox
             .Items.Clear()
         End With
         If Not _showSelectedOnly Then
@@ -346,7 +346,7 @@ Partial Public NotInheritable Class VarSelFrm
             End If
             UpdateButtonLayout()
             UpdateButtonStates()
-            With GetSelectionListBox()
+            With SelectionListBox
                 .Refresh()
                 ' After clearing, the spreadsheet returns to the column of the selection list's
                 ' top item, or to column 0 if that list is empty.

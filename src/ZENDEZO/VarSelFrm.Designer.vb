@@ -6,25 +6,124 @@ Partial Class VarSelFrm
 
     <System.Diagnostics.DebuggerStepThrough()> _
         Private Sub InitializeComponent()
-        Me.SetSelectionListBox(New RenlevoControls.ListBoxNC())
+        Me.PanelFormBack1 = New RenlevoControls.PanelFormBack()
+        Me.Btn_Cancel = New RenlevoControls.ButtonNC()
+        Me.Btn_OK = New RenlevoControls.ButtonNC()
+        Me.PanelBlueBorder1 = New RenlevoControls.PanelBlueBorder()
+        Me.PanelNC1 = New RenlevoControls.PanelNC()
+        Me.PanelNC3 = New RenlevoControls.PanelNC()
+        Me.Panel_Buttons = New RenlevoControls.PanelNC()
+        Me.Btn_MoveTop = New RenlevoControls.ButtonNC()
+        Me.Panel_TopBack = New RenlevoControls.PanelNC()
+        Me.Panel_SpreadBack = New RenlevoControls.PanelBlueBorder()
+        Me.Btn_MoveBottom = New RenlevoControls.ButtonNC()
+        Me.Btn_DeleteVar = New RenlevoControls.ButtonNC()
+        Me.Btn_MoveUp = New RenlevoControls.ButtonNC()
+        Me.Btn_MoveDown = New RenlevoControls.ButtonNC()
+        Me.Btn_DeleteAll = New RenlevoControls.ButtonNC()
+        Me.Label_Title = New RenlevoControls.LabelNC()
+        Me.Panel_AddVarsBtns = New RenlevoControls.PanelNC()
+        Me.PanelCurved_Columns = New RenlevoControls.PanelCurvedNC()
+        Me.PanelCurved_Vars = New RenlevoControls.PanelCurvedNC()
+        Me.PanelNC4 = New RenlevoControls.PanelNC()
+        Me.PanelCurved_SelectedVars = New RenlevoControls.PanelCurvedNC()
+        Me.PanelCurvedNC5 = New RenlevoControls.PanelCurvedNC()
+        Me.PanelNC15 = New RenlevoControls.PanelNC()
+        Me.LabelNC2 = New RenlevoControls.LabelNC()
+        Me.PanelCurvedNC6 = New RenlevoControls.PanelCurvedNC()
+        Me.PanelNC16 = New RenlevoControls.PanelNC()
+        Me.PanelNC17 = New RenlevoControls.PanelNC()
+        Me.PanelNC18 = New RenlevoControls.PanelNC()
+        Me.PanelNC19 = New RenlevoControls.PanelNC()
+        Me.Menu_View = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_View_ShowOnlyEmpty = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_View_ShowSelected = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_View_ShowColNumbers = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_View_ShowColLabels = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripMenuItem4 = New System.Windows.Forms.ToolStripSeparator()
+        Me.Menu_View_Sort123 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_View_SortABC = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Format = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Format_Collapsed = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Format_Expanded = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.Menu_Format_Names = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Format_Numbers = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SplitContainerNC1 = New RenlevoControls.SplitContainerNC()
+        Me.PanelCurved_DataPreview_Closed = New RenlevoControls.PanelCurvedNC()
+        Me.ListBox_Vars = New RenlevoControls.ListBoxNC()
+        Me.FPSPreview = New FarPoint.Win.Spread.FpSpread()
+        Me.ListBox_SelectedVars = New RenlevoControls.ListBoxNC()
+        Me.FormatMenu = New System.Windows.Forms.MenuStrip()
+        Me.Btn_DataPreview_Open = New RenlevoControls.ButtonNC()
+        Me.Btn_DataPreview_Closed = New RenlevoControls.ButtonNC()
+        Me.Panel_DataPreview_Separator = New RenlevoControls.PanelNC()
+        Me.PanelCurved_DataPreview_Open = New RenlevoControls.PanelCurvedNC()
+        Me.ToolTipNC1 = New RenlevoControls.ToolTipNC()
+        Me.Btn_Add = New RenlevoControls.ButtonNC()
+        Me.MenuEdit = New System.Windows.Forms.MenuStrip()
+        Me.Menu_Edit = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Edit_SelectAll = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
+        Me.Menu_Edit_Clear = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Edit_ClearAll = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator5 = New System.Windows.Forms.ToolStripSeparator()
+        Me.Menu_Edit_Sort123 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Edit_SortABC = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_View_ShowEmpty = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuStrip2 = New System.Windows.Forms.MenuStrip()
+        Me.Menu_Columns_Down = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
+        Me.Menu_Columns_Up = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuStrip3 = New System.Windows.Forms.MenuStrip()
+        Me.Menu_Clear_Selected = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Btn_Replace = New RenlevoControls.ButtonNC()
+        Me.menuFormatExpanded = New System.Windows.Forms.ToolStripMenuItem()
+        Me.separator1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.menuFormatNames = New System.Windows.Forms.ToolStripMenuItem()
+        Me.menuFormatNumbers = New System.Windows.Forms.ToolStripMenuItem()
+        Me.splitContainer1 = New RenlevoControls.SplitContainerNC()
+        Me.panelCurvedDataPreviewClosed = New RenlevoControls.PanelCurvedNC()
+        Me.listBoxVars = New RenlevoControls.ListBoxNC()
+        Me.preview = New FarPoint.Win.Spread.FpSpread()
+        Me.listBoxSelectedVars = New RenlevoControls.ListBoxNC()
+        Me.btnDataPreviewOpen = New RenlevoControls.ButtonNC()
+        Me.btnDataPreviewClosed = New RenlevoControls.ButtonNC()
+        Me.panelDataPreviewSeparator = New RenlevoControls.PanelNC()
+        Me.panelCurvedDataPreviewOpen = New RenlevoControls.PanelCurvedNC()
+        Me.toolTip1 = New RenlevoControls.ToolTipNC()
+        Me.btnAdd = New RenlevoControls.ButtonNC()
+        Me.editMenu = New System.Windows.Forms.MenuStrip()
+        Me.menuEditSelectAll = New System.Windows.Forms.ToolStripMenuItem()
+        Me.separator2 = New System.Windows.Forms.ToolStripSeparator()
+        Me.menuEditClear = New System.Windows.Forms.ToolStripMenuItem()
+        Me.menuEditClearAll = New System.Windows.Forms.ToolStripMenuItem()
+        Me.separator5 = New System.Windows.Forms.ToolStripSeparator()
+        Me.menuEditSort123 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.menuEditSortAbc = New System.Windows.Forms.ToolStripMenuItem()
+        Me.menuViewShowEmpty = New System.Windows.Forms.ToolStripMenuItem()
+        Me.menuColumnsDown = New System.Windows.Forms.ToolStripMenuItem()
+        Me.menuColumnsUp = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ViewMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SelectionListBox = New RenlevoControls.ListBoxNC()
         Me.FormBackPanel = New RenlevoControls.PanelFormBack()
         Me.BlueBorderPanel = New RenlevoControls.PanelBlueBorder()
         Me.ContentPanel = New RenlevoControls.PanelNC()
-        Me.SetMainSplitContainer(New RenlevoControls.SplitContainerNC())
+        Me.MainSplitContainer = New RenlevoControls.SplitContainerNC()
         Me.HeaderPanel = New RenlevoControls.PanelNC()
         Me.CurvedSidePanel = New RenlevoControls.PanelCurvedNC()
         Me.CurvedMainPanel = New RenlevoControls.PanelCurvedNC()
         Me.DetailPanel = New RenlevoControls.PanelNC()
         Me.TitleLabel = New RenlevoControls.LabelNC()
-        Me.SetMainMenu(New System.Windows.Forms.MenuStrip())
-        Me.SetApplyMenuItem(New System.Windows.Forms.ToolStripMenuItem())
-        Me.SetFileMenuStrip(New System.Windows.Forms.MenuStrip())
-        Me.SetHelpMenuItem(New System.Windows.Forms.ToolStripMenuItem())
-        Me.SetEditMenuStrip(New System.Windows.Forms.MenuStrip())
-        Me.SetSearchMenuItem(New System.Windows.Forms.ToolStripMenuItem())
-        Me.SetMainMenuStrip(New System.Windows.Forms.MenuStrip())
+        Me.MainMenu = New System.Windows.Forms.MenuStrip()
+        Me.ApplyMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.FileMenuStrip = New System.Windows.Forms.MenuStrip()
+        Me.HelpMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.EditMenuStrip = New System.Windows.Forms.MenuStrip()
+        Me.SearchMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MainMenuStrip = New System.Windows.Forms.MenuStrip()
         Me.FileMenu = New System.Windows.Forms.ToolStripMenuItem()
-        Me.SetExitMenuItem(New System.Windows.Forms.ToolStripMenuItem())
+        Me.ExitMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.OpenMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SaveMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ExportMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -33,12 +132,12 @@ Partial Class VarSelFrm
         Me.CloseMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ExitMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.FooterPanel = New RenlevoControls.PanelNC()
-        Me.SetSelectButton(New RenlevoControls.ButtonNC())
-        Me.SetCloseButton(New RenlevoControls.ButtonNC())
+        Me.SelectButton = New RenlevoControls.ButtonNC()
+        Me.CloseButton = New RenlevoControls.ButtonNC()
         Me.CurvedDetailPanel = New RenlevoControls.PanelCurvedNC()
         Me.CurvedFooterPanel = New RenlevoControls.PanelCurvedNC()
         Me.GroupPanel = New RenlevoControls.PanelNC()
-        Me.SetSecondaryListBox(New RenlevoControls.ListBoxNC())
+        Me.SecondaryListBox = New RenlevoControls.ListBoxNC()
         Me.SummaryPanel = New RenlevoControls.PanelNC()
         Me.ItemsPanel = New RenlevoControls.PanelNC()
         Me.CurvedStatusPanel = New RenlevoControls.PanelCurvedNC()
@@ -50,80 +149,80 @@ Partial Class VarSelFrm
         Me.CancelButton = New RenlevoControls.ButtonNC()
         Me.ResetButton = New RenlevoControls.ButtonNC()
         Me.LegendPanel = New RenlevoControls.PanelNC()
-        Me.SetToolbarMenuStrip(New System.Windows.Forms.MenuStrip())
-        Me.SetDropDownMenuItem(New System.Windows.Forms.ToolStripMenuItem())
-        Me.SetExportMenuItem(New System.Windows.Forms.ToolStripMenuItem())
-        Me.SetExportSeparator(New System.Windows.Forms.ToolStripSeparator())
-        Me.SetPrintMenuItem(New System.Windows.Forms.ToolStripMenuItem())
-        Me.SetSaveMenuItem(New System.Windows.Forms.ToolStripMenuItem())
-        Me.SetSaveSeparator(New System.Windows.Forms.ToolStripSeparator())
-        Me.SetOpenMenuItem(New System.Windows.Forms.ToolStripMenuItem())
-        Me.SetCloseMenuItem(New System.Windows.Forms.ToolStripMenuItem())
+        Me.ToolbarMenuStrip = New System.Windows.Forms.MenuStrip()
+        Me.DropDownMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ExportMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ExportSeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.PrintMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SaveMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SaveSeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.OpenMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CloseMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.StatusLabel = New RenlevoControls.LabelNC()
-        Me.SetMainPanel(New RenlevoControls.PanelNC())
-        Me.SetCurvedPanel(New RenlevoControls.PanelCurvedNC())
-        Me.SetSecondButton(New RenlevoControls.ButtonNC())
-        Me.SetSecondaryCurvedPanel(New RenlevoControls.PanelCurvedNC())
+        Me.MainPanel = New RenlevoControls.PanelNC()
+        Me.CurvedPanel = New RenlevoControls.PanelCurvedNC()
+        Me.SecondButton = New RenlevoControls.ButtonNC()
+        Me.SecondaryCurvedPanel = New RenlevoControls.PanelCurvedNC()
         Me.HeaderBorderPanel = New RenlevoControls.PanelBlueBorder()
-        Me.SetSpreadSheet(New FarPoint.Win.Spread.FpSpread())
+        Me.SpreadSheet = New FarPoint.Win.Spread.FpSpread()
         Me.SelectionSheet = New FarPoint.Win.Spread.SheetView()
-        Me.SetFirstButton(New RenlevoControls.ButtonNC())
+        Me.FirstButton = New RenlevoControls.ButtonNC()
         Me.ListPanel = New RenlevoControls.PanelNC()
         Me.OptionsPanel = New RenlevoControls.PanelNC()
         Me.PrimaryButton = New RenlevoControls.ButtonNC()
-        Me.SetContextMenuStrip(New System.Windows.Forms.MenuStrip())
+        Me.ContextMenuStrip = New System.Windows.Forms.MenuStrip()
         Me.ViewMenu = New System.Windows.Forms.ToolStripMenuItem()
-        Me.SetPrimaryMenuItem(New System.Windows.Forms.ToolStripMenuItem())
+        Me.PrimaryMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ZoomMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.SetPrimarySeparator(New System.Windows.Forms.ToolStripSeparator())
-        Me.SetSecondaryMenuItem(New System.Windows.Forms.ToolStripMenuItem())
-        Me.SetTertiaryMenuItem(New System.Windows.Forms.ToolStripMenuItem())
+        Me.PrimarySeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.SecondaryMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.TertiaryMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SecondaryButton = New RenlevoControls.ButtonNC()
-        Me.SetHelpToolTip(New RenlevoControls.ToolTipNC())
+        Me.HelpToolTip = New RenlevoControls.ToolTipNC()
         Me.FormBackPanel.SuspendLayout()
         Me.BlueBorderPanel.SuspendLayout()
         Me.ContentPanel.SuspendLayout()
-        Me.GetMainSplitContainer().Panel1.SuspendLayout()
-        Me.GetMainSplitContainer().Panel2.SuspendLayout()
-        Me.GetMainSplitContainer().SuspendLayout()
+        Me.MainSplitContainer.Panel1.SuspendLayout()
+        Me.MainSplitContainer.Panel2.SuspendLayout()
+        Me.MainSplitContainer.SuspendLayout()
         Me.HeaderPanel.SuspendLayout()
         Me.CurvedSidePanel.SuspendLayout()
         Me.CurvedMainPanel.SuspendLayout()
         Me.DetailPanel.SuspendLayout()
         Me.MainMenu().SuspendLayout()
-        Me.GetFileMenuStrip().SuspendLayout()
-        Me.GetEditMenuStrip().SuspendLayout()
-        Me.GetMainMenuStrip().SuspendLayout()
+        Me.FileMenuStrip.SuspendLayout()
+        Me.EditMenuStrip.SuspendLayout()
+        Me.MainMenuStrip.SuspendLayout()
         Me.FooterPanel.SuspendLayout()
         Me.CurvedDetailPanel.SuspendLayout()
         Me.CurvedFooterPanel.SuspendLayout()
         Me.GroupPanel.SuspendLayout()
         Me.CurvedStatusPanel.SuspendLayout()
         Me.LegendPanel.SuspendLayout()
-        Me.GetToolbarMenuStrip().SuspendLayout()
-        Me.GetCurvedPanel().SuspendLayout()
-        Me.GetSecondaryCurvedPanel().SuspendLayout()
+        Me.ToolbarMenuStrip.SuspendLayout()
+        Me.CurvedPanel.SuspendLayout()
+        Me.SecondaryCurvedPanel.SuspendLayout()
         Me.HeaderBorderPanel.SuspendLayout()
-        CType(Me.GetSpreadSheet(), System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.SpreadSheet, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.SelectionSheet, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.OptionsPanel.SuspendLayout()
-        Me.GetContextMenuStrip().SuspendLayout()
+        Me.ContextMenuStrip.SuspendLayout()
         Me.SuspendLayout()
         '
         'SelectionListBox
         '
-        Me.GetSelectionListBox().BackColor = System.Drawing.Color.White
-        Me.GetSelectionListBox().BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.GetSelectionListBox().Dock = System.Windows.Forms.DockStyle.Fill
-        Me.GetSelectionListBox().DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
-        Me.GetSelectionListBox().IntegralHeight = False
-        Me.GetSelectionListBox().ItemHeight = 18
-        Me.GetSelectionListBox().Location = New System.Drawing.Point(2, 2)
-        Me.GetSelectionListBox().Name = "lbx_Available"
-        Me.GetSelectionListBox().SelectionMode = System.Windows.Forms.SelectionMode.MultiExtended
-        Me.GetSelectionListBox().Size = New System.Drawing.Size(628, 401)
-        Me.GetSelectionListBox().TabIndex = 0
-        Me.GetSelectionListBox().Tag = ""
+        Me.SelectionListBox.BackColor = System.Drawing.Color.White
+        Me.SelectionListBox.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.SelectionListBox.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SelectionListBox.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
+        Me.SelectionListBox.IntegralHeight = False
+        Me.SelectionListBox.ItemHeight = 18
+        Me.SelectionListBox.Location = New System.Drawing.Point(2, 2)
+        Me.SelectionListBox.Name = "lbx_Available"
+        Me.SelectionListBox.SelectionMode = System.Windows.Forms.SelectionMode.MultiExtended
+        Me.SelectionListBox.Size = New System.Drawing.Size(628, 401)
+        Me.SelectionListBox.TabIndex = 0
+        Me.SelectionListBox.Tag = ""
         '
         'FormBackPanel
         '
@@ -147,7 +246,7 @@ Partial Class VarSelFrm
         'ContentPanel
         '
         Me.ContentPanel.BackColor = System.Drawing.Color.White
-        Me.ContentPanel.Controls.Add(Me.GetMainSplitContainer())
+        Me.ContentPanel.Controls.Add(Me.MainSplitContainer)
         Me.ContentPanel.Controls.Add(Me.ListPanel)
         Me.ContentPanel.Dock = System.Windows.Forms.DockStyle.Fill
         Me.ContentPanel.Location = New System.Drawing.Point(1, 1)
@@ -158,27 +257,27 @@ Partial Class VarSelFrm
         '
         'MainSplitContainer
         '
-        Me.GetMainSplitContainer().Dock = System.Windows.Forms.DockStyle.Fill
-        Me.GetMainSplitContainer().FixedPanel = System.Windows.Forms.FixedPanel.Panel2
-        Me.GetMainSplitContainer().Location = New System.Drawing.Point(10, 10)
-        Me.GetMainSplitContainer().Name = "splitCon_Variables"
-        Me.GetMainSplitContainer().Orientation = System.Windows.Forms.Orientation.Horizontal
+        Me.MainSplitContainer.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.MainSplitContainer.FixedPanel = System.Windows.Forms.FixedPanel.Panel2
+        Me.MainSplitContainer.Location = New System.Drawing.Point(10, 10)
+        Me.MainSplitContainer.Name = "splitCon_Variables"
+        Me.MainSplitContainer.Orientation = System.Windows.Forms.Orientation.Horizontal
         '
         'MainSplitContainer.Panel1
         '
-        Me.GetMainSplitContainer().Panel1.Controls.Add(Me.HeaderPanel)
-        Me.GetMainSplitContainer().Panel1.Controls.Add(Me.GetMainPanel())
-        Me.GetMainSplitContainer().Panel1.Controls.Add(Me.GetCurvedPanel())
-        Me.GetMainSplitContainer().Panel1MinSize = 320
+        Me.MainSplitContainer.Panel1.Controls.Add(Me.HeaderPanel)
+        Me.MainSplitContainer.Panel1.Controls.Add(Me.MainPanel)
+        Me.MainSplitContainer.Panel1.Controls.Add(Me.CurvedPanel)
+        Me.MainSplitContainer.Panel1MinSize = 320
         '
         'MainSplitContainer.Panel2
         '
-        Me.GetMainSplitContainer().Panel2.Controls.Add(Me.GetSecondaryCurvedPanel())
-        Me.GetMainSplitContainer().Panel2MinSize = 144
-        Me.GetMainSplitContainer().Size = New System.Drawing.Size(967, 682)
-        Me.GetMainSplitContainer().SplitterDistance = 481
-        Me.GetMainSplitContainer().SplitterWidth = 15
-        Me.GetMainSplitContainer().TabIndex = 46
+        Me.MainSplitContainer.Panel2.Controls.Add(Me.SecondaryCurvedPanel)
+        Me.MainSplitContainer.Panel2MinSize = 144
+        Me.MainSplitContainer.Size = New System.Drawing.Size(967, 682)
+        Me.MainSplitContainer.SplitterDistance = 481
+        Me.MainSplitContainer.SplitterWidth = 15
+        Me.MainSplitContainer.TabIndex = 46
         '
         'HeaderPanel
         '
@@ -212,7 +311,7 @@ Partial Class VarSelFrm
         Me.CurvedMainPanel.BackColor2 = System.Drawing.Color.White
         Me.CurvedMainPanel.BorderColor = System.Drawing.Color.Silver
         Me.CurvedMainPanel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.CurvedMainPanel.Controls.Add(Me.GetSelectionListBox())
+        Me.CurvedMainPanel.Controls.Add(Me.SelectionListBox)
         Me.CurvedMainPanel.Curvature = 5
         Me.CurvedMainPanel.CurveMode = RenlevoControls.CornerCurveMode.Bottom
         Me.CurvedMainPanel.Dock = System.Windows.Forms.DockStyle.Fill
@@ -228,9 +327,9 @@ Partial Class VarSelFrm
         Me.DetailPanel.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
         Me.DetailPanel.Controls.Add(Me.TitleLabel)
         Me.DetailPanel.Controls.Add(Me.MainMenu())
-        Me.DetailPanel.Controls.Add(Me.GetFileMenuStrip())
-        Me.DetailPanel.Controls.Add(Me.GetEditMenuStrip())
-        Me.DetailPanel.Controls.Add(Me.GetMainMenuStrip())
+        Me.DetailPanel.Controls.Add(Me.FileMenuStrip)
+        Me.DetailPanel.Controls.Add(Me.EditMenuStrip)
+        Me.DetailPanel.Controls.Add(Me.MainMenuStrip)
         Me.DetailPanel.Dock = System.Windows.Forms.DockStyle.Top
         Me.DetailPanel.Location = New System.Drawing.Point(0, 0)
         Me.DetailPanel.Name = "pnl_VarList_Available"
@@ -264,7 +363,7 @@ Partial Class VarSelFrm
         Me.MainMenu().Size = New System.Drawing.Size(36, 26)
         Me.MainMenu().TabIndex = 28
         Me.MainMenu().Text = "MenuStrip1"
-        Me.GetHelpToolTip().SetToolTip(Me.MainMenu(), "Options for the Available Variable List.")
+        Me.HelpToolTip.SetToolTip(Me.MainMenu(), "Options for the Available Variable List.")
         '
         'ApplyMenuItem
         '
@@ -275,74 +374,74 @@ Partial Class VarSelFrm
         '
         'FileMenuStrip
         '
-        Me.GetFileMenuStrip().BackColor = System.Drawing.Color.Transparent
-        Me.GetFileMenuStrip().Dock = System.Windows.Forms.DockStyle.Right
-        Me.GetFileMenuStrip().Font = New System.Drawing.Font("Arial", 7.6!)
-        Me.GetFileMenuStrip().ImageScalingSize = New System.Drawing.Size(20, 20)
-        Me.GetFileMenuStrip().Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GetHelpMenuItem()})
-        Me.GetFileMenuStrip().LayoutStyle = System.Windows.Forms.ToolStripLayoutStyle.HorizontalStackWithOverflow
-        Me.GetFileMenuStrip().Location = New System.Drawing.Point(507, 2)
-        Me.GetFileMenuStrip().Name = "menu_SelectVariables"
-        Me.GetFileMenuStrip().Padding = New System.Windows.Forms.Padding(0, 2, 0, 2)
-        Me.GetFileMenuStrip().Size = New System.Drawing.Size(31, 26)
-        Me.GetFileMenuStrip().TabIndex = 27
-        Me.GetFileMenuStrip().Text = "MenuStrip1"
-        Me.GetHelpToolTip().SetToolTip(Me.GetFileMenuStrip(), "Allows the user to copy the variable selected in the Available box to the selected" & _
+        Me.FileMenuStrip.BackColor = System.Drawing.Color.Transparent
+        Me.FileMenuStrip.Dock = System.Windows.Forms.DockStyle.Right
+        Me.FileMenuStrip.Font = New System.Drawing.Font("Arial", 7.6!)
+        Me.FileMenuStrip.ImageScalingSize = New System.Drawing.Size(20, 20)
+        Me.FileMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.HelpMenuItem})
+        Me.FileMenuStrip.LayoutStyle = System.Windows.Forms.ToolStripLayoutStyle.HorizontalStackWithOverflow
+        Me.FileMenuStrip.Location = New System.Drawing.Point(507, 2)
+        Me.FileMenuStrip.Name = "menu_SelectVariables"
+        Me.FileMenuStrip.Padding = New System.Windows.Forms.Padding(0, 2, 0, 2)
+        Me.FileMenuStrip.Size = New System.Drawing.Size(31, 26)
+        Me.FileMenuStrip.TabIndex = 27
+        Me.FileMenuStrip.Text = "MenuStrip1"
+        Me.HelpToolTip.SetToolTip(Me.FileMenuStrip, "Allows the user to copy the variable selected in the Available box to the selected" & _
                 " variable list.")
         '
         'HelpMenuItem
         '
-        Me.GetHelpMenuItem().Image = Reporting.ImageResources.Columns_Down
-        Me.GetHelpMenuItem().ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-        Me.GetHelpMenuItem().Name = "mnu_AddSelected"
-        Me.GetHelpMenuItem().Padding = New System.Windows.Forms.Padding(0)
-        Me.GetHelpMenuItem().Size = New System.Drawing.Size(29, 22)
+        Me.HelpMenuItem.Image = Reporting.ImageResources.Columns_Down
+        Me.HelpMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.HelpMenuItem.Name = "mnu_AddSelected"
+        Me.HelpMenuItem.Padding = New System.Windows.Forms.Padding(0)
+        Me.HelpMenuItem.Size = New System.Drawing.Size(29, 22)
         '
         'EditMenuStrip
         '
-        Me.GetEditMenuStrip().BackColor = System.Drawing.Color.Transparent
-        Me.GetEditMenuStrip().Dock = System.Windows.Forms.DockStyle.Right
-        Me.GetEditMenuStrip().Font = New System.Drawing.Font("Arial", 7.6!)
-        Me.GetEditMenuStrip().ImageScalingSize = New System.Drawing.Size(20, 20)
-        Me.GetEditMenuStrip().Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GetViewMenuItem()})
-        Me.GetEditMenuStrip().LayoutStyle = System.Windows.Forms.ToolStripLayoutStyle.HorizontalStackWithOverflow
-        Me.GetEditMenuStrip().Location = New System.Drawing.Point(538, 2)
-        Me.GetEditMenuStrip().Name = "MenuStrip1"
-        Me.GetEditMenuStrip().Padding = New System.Windows.Forms.Padding(0, 2, 0, 2)
-        Me.GetEditMenuStrip().Size = New System.Drawing.Size(31, 26)
-        Me.GetEditMenuStrip().TabIndex = 26
-        Me.GetEditMenuStrip().Text = "MenuStrip1"
-        Me.GetHelpToolTip().SetToolTip(Me.GetEditMenuStrip(), "Forces a variable to be included in the selected variable list. Once the variable " & _
+        Me.EditMenuStrip.BackColor = System.Drawing.Color.Transparent
+        Me.EditMenuStrip.Dock = System.Windows.Forms.DockStyle.Right
+        Me.EditMenuStrip.Font = New System.Drawing.Font("Arial", 7.6!)
+        Me.EditMenuStrip.ImageScalingSize = New System.Drawing.Size(20, 20)
+        Me.EditMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ViewMenuItem})
+        Me.EditMenuStrip.LayoutStyle = System.Windows.Forms.ToolStripLayoutStyle.HorizontalStackWithOverflow
+        Me.EditMenuStrip.Location = New System.Drawing.Point(538, 2)
+        Me.EditMenuStrip.Name = "MenuStrip1"
+        Me.EditMenuStrip.Padding = New System.Windows.Forms.Padding(0, 2, 0, 2)
+        Me.EditMenuStrip.Size = New System.Drawing.Size(31, 26)
+        Me.EditMenuStrip.TabIndex = 26
+        Me.EditMenuStrip.Text = "MenuStrip1"
+        Me.HelpToolTip.SetToolTip(Me.EditMenuStrip, "Forces a variable to be included in the selected variable list. Once the variable " & _
                 "is added, a delete button will appear next to the variable to allow the user to " & _
                 "remove the variable.")
         '
         'ViewMenuItem
         '
-        Me.GetViewMenuItem().Image = Reporting.ImageResources.Columns_Up
-        Me.GetViewMenuItem().ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-        Me.GetViewMenuItem().Name = "mnu_MustBeSame_Yes"
-        Me.GetViewMenuItem().Padding = New System.Windows.Forms.Padding(0)
-        Me.GetViewMenuItem().Size = New System.Drawing.Size(29, 22)
+        Me.ViewMenuItem.Image = Reporting.ImageResources.Columns_Up
+        Me.ViewMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.ViewMenuItem.Name = "mnu_MustBeSame_Yes"
+        Me.ViewMenuItem.Padding = New System.Windows.Forms.Padding(0)
+        Me.ViewMenuItem.Size = New System.Drawing.Size(29, 22)
         '
         'MainMenuStrip
         '
-        Me.GetMainMenuStrip().BackColor = System.Drawing.Color.Transparent
-        Me.GetMainMenuStrip().Dock = System.Windows.Forms.DockStyle.Right
-        Me.GetMainMenuStrip().Font = New System.Drawing.Font("Arial", 7.6!)
-        Me.GetMainMenuStrip().ImageScalingSize = New System.Drawing.Size(20, 20)
-        Me.GetMainMenuStrip().Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileMenu})
-        Me.GetMainMenuStrip().LayoutStyle = System.Windows.Forms.ToolStripLayoutStyle.HorizontalStackWithOverflow
-        Me.GetMainMenuStrip().Location = New System.Drawing.Point(569, 2)
-        Me.GetMainMenuStrip().Name = "MenuStrip_Variable"
-        Me.GetMainMenuStrip().Padding = New System.Windows.Forms.Padding(0, 2, 0, 2)
-        Me.GetMainMenuStrip().Size = New System.Drawing.Size(61, 26)
-        Me.GetMainMenuStrip().TabIndex = 25
-        Me.GetMainMenuStrip().Text = "MenuStrip1"
-        Me.GetHelpToolTip().SetToolTip(Me.GetMainMenuStrip(), "Options used to arrange the available variable list.")
+        Me.MainMenuStrip.BackColor = System.Drawing.Color.Transparent
+        Me.MainMenuStrip.Dock = System.Windows.Forms.DockStyle.Right
+        Me.MainMenuStrip.Font = New System.Drawing.Font("Arial", 7.6!)
+        Me.MainMenuStrip.ImageScalingSize = New System.Drawing.Size(20, 20)
+        Me.MainMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileMenu})
+        Me.MainMenuStrip.LayoutStyle = System.Windows.Forms.ToolStripLayoutStyle.HorizontalStackWithOverflow
+        Me.MainMenuStrip.Location = New System.Drawing.Point(569, 2)
+        Me.MainMenuStrip.Name = "MenuStrip_Variable"
+        Me.MainMenuStrip.Padding = New System.Windows.Forms.Padding(0, 2, 0, 2)
+        Me.MainMenuStrip.Size = New System.Drawing.Size(61, 26)
+        Me.MainMenuStrip.TabIndex = 25
+        Me.MainMenuStrip.Text = "MenuStrip1"
+        Me.HelpToolTip.SetToolTip(Me.MainMenuStrip, "Options used to arrange the available variable list.")
         '
         'FileMenu
         '
-        Me.FileMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GetExitMenuItem(), Me.OpenMenuItem, Me.SaveMenuItem, Me.ExportMenuItem, Me.PrintMenuItem, Me.MenuSeparator, Me.CloseMenuItem, Me.ExitMenuItem})
+        Me.FileMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ExitMenuItem, Me.OpenMenuItem, Me.SaveMenuItem, Me.ExportMenuItem, Me.PrintMenuItem, Me.MenuSeparator, Me.CloseMenuItem, Me.ExitMenuItem})
         Me.FileMenu.ForeColor = System.Drawing.Color.FromArgb(CType(CType(48, Byte), Integer), CType(CType(82, Byte), Integer), CType(CType(124, Byte), Integer))
         Me.FileMenu.Image = Reporting.ImageResources.Arrow_Menu
         Me.FileMenu.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -354,10 +453,10 @@ Partial Class VarSelFrm
         '
         'ExitMenuItem (first)
         '
-        Me.GetExitMenuItem().ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-        Me.GetExitMenuItem().Name = "ToolStripMenuItem4"
-        Me.GetExitMenuItem().Size = New System.Drawing.Size(290, 24)
-        Me.GetExitMenuItem().Text = "New"
+        Me.ExitMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.ExitMenuItem.Name = "ToolStripMenuItem4"
+        Me.ExitMenuItem.Size = New System.Drawing.Size(290, 24)
+        Me.ExitMenuItem.Text = "New"
         '
         'OpenMenuItem
         '
@@ -412,7 +511,7 @@ Partial Class VarSelFrm
         'FooterPanel
         '
         Me.FooterPanel.Controls.Add(Me.SelectButton())
-        Me.FooterPanel.Controls.Add(Me.GetCloseButton())
+        Me.FooterPanel.Controls.Add(Me.CloseButton)
         Me.FooterPanel.Dock = System.Windows.Forms.DockStyle.Right
         Me.FooterPanel.Location = New System.Drawing.Point(632, 0)
         Me.FooterPanel.Name = "MenuStrip_SortVariables"
@@ -433,27 +532,27 @@ Partial Class VarSelFrm
         Me.SelectButton().Tag = ""
         Me.SelectButton().Text = "Move"
         Me.SelectButton().TextImageRelation = System.Windows.Forms.TextImageRelation.TextBeforeImage
-        Me.GetHelpToolTip().SetToolTip(Me.SelectButton(), "Clicking this button will copy the currently selected variable(s) in the available" & _
+        Me.HelpToolTip.SetToolTip(Me.SelectButton(), "Clicking this button will copy the currently selected variable(s) in the available" & _
                 " variables list to the selected variables list.")
         Me.SelectButton().UseVisualStyleBackColor = True
         '
         'CloseButton
         '
-        Me.GetCloseButton().Anchor = CType((System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.GetCloseButton().Enabled = False
-        Me.GetCloseButton().ForeColor = System.Drawing.Color.FromArgb(CType(CType(48, Byte), Integer), CType(CType(82, Byte), Integer), CType(CType(124, Byte), Integer))
-        Me.GetCloseButton().Image = Reporting.ImageResources.Variable_Right2
-        Me.GetCloseButton().ImageAlign = System.Drawing.ContentAlignment.MiddleRight
-        Me.GetCloseButton().Location = New System.Drawing.Point(2, 166)
-        Me.GetCloseButton().Name = "btn_AddAll"
-        Me.GetCloseButton().Size = New System.Drawing.Size(81, DefaultRowCount)
-        Me.GetCloseButton().TabIndex = 0
-        Me.GetCloseButton().Tag = ""
-        Me.GetCloseButton().Text = "Move All"
-        Me.GetCloseButton().TextImageRelation = System.Windows.Forms.TextImageRelation.TextBeforeImage
-        Me.GetHelpToolTip().SetToolTip(Me.GetCloseButton(), "Clicking this button will copy all the variables in the available variables list " & _
+        Me.CloseButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.CloseButton.Enabled = False
+        Me.CloseButton.ForeColor = System.Drawing.Color.FromArgb(CType(CType(48, Byte), Integer), CType(CType(82, Byte), Integer), CType(CType(124, Byte), Integer))
+        Me.CloseButton.Image = Reporting.ImageResources.Variable_Right2
+        Me.CloseButton.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.CloseButton.Location = New System.Drawing.Point(2, 166)
+        Me.CloseButton.Name = "btn_AddAll"
+        Me.CloseButton.Size = New System.Drawing.Size(81, DefaultRowCount)
+        Me.CloseButton.TabIndex = 0
+        Me.CloseButton.Tag = ""
+        Me.CloseButton.Text = "Move All"
+        Me.CloseButton.TextImageRelation = System.Windows.Forms.TextImageRelation.TextBeforeImage
+        Me.HelpToolTip.SetToolTip(Me.CloseButton, "Clicking this button will copy all the variables in the available variables list " & _
                 "to the selected variables list.")
-        Me.GetCloseButton().UseVisualStyleBackColor = True
+        Me.CloseButton.UseVisualStyleBackColor = True
         '
         'CurvedDetailPanel
         '
@@ -491,7 +590,7 @@ Partial Class VarSelFrm
         '
         'GroupPanel
         '
-        Me.GroupPanel.Controls.Add(Me.GetSecondaryListBox())
+        Me.GroupPanel.Controls.Add(Me.SecondaryListBox)
         Me.GroupPanel.Dock = System.Windows.Forms.DockStyle.Fill
         Me.GroupPanel.Location = New System.Drawing.Point(0, 1)
         Me.GroupPanel.Name = "pnl_SelectedVars"
@@ -501,18 +600,18 @@ Partial Class VarSelFrm
         '
         'SecondaryListBox
         '
-        Me.GetSecondaryListBox().BackColor = System.Drawing.Color.White
-        Me.GetSecondaryListBox().BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.GetSecondaryListBox().Dock = System.Windows.Forms.DockStyle.Fill
-        Me.GetSecondaryListBox().DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
-        Me.GetSecondaryListBox().IntegralHeight = False
-        Me.GetSecondaryListBox().ItemHeight = 16
-        Me.GetSecondaryListBox().Location = New System.Drawing.Point(2, 1)
-        Me.GetSecondaryListBox().Name = "lbx_Selected"
-        Me.GetSecondaryListBox().SelectionMode = System.Windows.Forms.SelectionMode.MultiExtended
-        Me.GetSecondaryListBox().Size = New System.Drawing.Size(217, 401)
-        Me.GetSecondaryListBox().TabIndex = 0
-        Me.GetSecondaryListBox().Tag = ""
+        Me.SecondaryListBox.BackColor = System.Drawing.Color.White
+        Me.SecondaryListBox.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.SecondaryListBox.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SecondaryListBox.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
+        Me.SecondaryListBox.IntegralHeight = False
+        Me.SecondaryListBox.ItemHeight = 16
+        Me.SecondaryListBox.Location = New System.Drawing.Point(2, 1)
+        Me.SecondaryListBox.Name = "lbx_Selected"
+        Me.SecondaryListBox.SelectionMode = System.Windows.Forms.SelectionMode.MultiExtended
+        Me.SecondaryListBox.Size = New System.Drawing.Size(217, 401)
+        Me.SecondaryListBox.TabIndex = 0
+        Me.SecondaryListBox.Tag = ""
         '
         'SummaryPanel
         '
@@ -564,7 +663,7 @@ Partial Class VarSelFrm
         Me.ApplyButton.Size = New System.Drawing.Size(26, 26)
         Me.ApplyButton.TabIndex = 1
         Me.ApplyButton.Tag = ""
-        Me.GetHelpToolTip().SetToolTip(Me.ApplyButton, "Selects a variable that has the same value as the other variable in the variable " & _
+        Me.HelpToolTip.SetToolTip(Me.ApplyButton, "Selects a variable that has the same value as the other variable in the variable " & _
                 "list.")
         Me.ApplyButton.UseVisualStyleBackColor = True
         '
@@ -577,7 +676,7 @@ Partial Class VarSelFrm
         Me.BackButton.Name = "btn_Unique"
         Me.BackButton.Size = New System.Drawing.Size(26, 26)
         Me.BackButton.TabIndex = 13
-        Me.GetHelpToolTip().SetToolTip(Me.BackButton, "Forces a variable to be included in the selected variable list. Once the variable " & _
+        Me.HelpToolTip.SetToolTip(Me.BackButton, "Forces a variable to be included in the selected variable list. Once the variable " & _
                 "is added, a delete button will appear next to the variable to allow the user to " & _
                 "remove the variable.")
         Me.BackButton.UseVisualStyleBackColor = True
@@ -601,7 +700,7 @@ Partial Class VarSelFrm
         Me.HelpButton.Name = "btn_SortLeft"
         Me.HelpButton.Size = New System.Drawing.Size(26, 26)
         Me.HelpButton.TabIndex = 12
-        Me.GetHelpToolTip().SetToolTip(Me.HelpButton, "Clicking this button will copy the currently selected variable(s) in the available" & _
+        Me.HelpToolTip.SetToolTip(Me.HelpButton, "Clicking this button will copy the currently selected variable(s) in the available" & _
                 " variables list to the selected variables list.")
         Me.HelpButton.UseVisualStyleBackColor = True
         '
@@ -613,7 +712,7 @@ Partial Class VarSelFrm
         Me.NextButton.Name = "btn_ClearSel"
         Me.NextButton.Size = New System.Drawing.Size(26, 26)
         Me.NextButton.TabIndex = 0
-        Me.GetHelpToolTip().SetToolTip(Me.NextButton, "Remove the selected variable or variables from the selected variables list.")
+        Me.HelpToolTip.SetToolTip(Me.NextButton, "Remove the selected variable or variables from the selected variables list.")
         Me.NextButton.UseVisualStyleBackColor = True
         '
         'CancelButton
@@ -625,7 +724,7 @@ Partial Class VarSelFrm
         Me.CancelButton.Name = "btn_MoveDown"
         Me.CancelButton.Size = New System.Drawing.Size(26, 26)
         Me.CancelButton.TabIndex = 11
-        Me.GetHelpToolTip().SetToolTip(Me.CancelButton, "Clicking this button will move the selected variables down.")
+        Me.HelpToolTip.SetToolTip(Me.CancelButton, "Clicking this button will move the selected variables down.")
         Me.CancelButton.UseVisualStyleBackColor = True
         '
         'ResetButton
@@ -637,13 +736,13 @@ Partial Class VarSelFrm
         Me.ResetButton.Name = "btn_MoveUp"
         Me.ResetButton.Size = New System.Drawing.Size(26, 26)
         Me.ResetButton.TabIndex = 10
-        Me.GetHelpToolTip().SetToolTip(Me.ResetButton, "Clicking this button will move the selected variables up.")
+        Me.HelpToolTip.SetToolTip(Me.ResetButton, "Clicking this button will move the selected variables up.")
         Me.ResetButton.UseVisualStyleBackColor = True
         '
         'LegendPanel
         '
         Me.LegendPanel.AutoSize = True
-        Me.LegendPanel.Controls.Add(Me.GetToolbarMenuStrip())
+        Me.LegendPanel.Controls.Add(Me.ToolbarMenuStrip)
         Me.LegendPanel.Controls.Add(Me.StatusLabel)
         Me.LegendPanel.Dock = System.Windows.Forms.DockStyle.Top
         Me.LegendPanel.Location = New System.Drawing.Point(0, 0)
@@ -654,82 +753,82 @@ Partial Class VarSelFrm
         '
         'ToolbarMenuStrip
         '
-        Me.GetToolbarMenuStrip().BackColor = System.Drawing.Color.FromArgb(CType(CType(235, Byte), Integer), CType(CType(235, Byte), Integer), CType(CType(235, Byte), Integer))
-        Me.GetToolbarMenuStrip().Dock = System.Windows.Forms.DockStyle.Right
-        Me.GetToolbarMenuStrip().Font = New System.Drawing.Font("Arial", 7.6!)
-        Me.GetToolbarMenuStrip().ImageScalingSize = New System.Drawing.Size(20, 20)
-        Me.GetToolbarMenuStrip().Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GetDropDownMenuItem()})
-        Me.GetToolbarMenuStrip().LayoutStyle = System.Windows.Forms.ToolStripLayoutStyle.HorizontalStackWithOverflow
-        Me.GetToolbarMenuStrip().Location = New System.Drawing.Point(188, 2)
-        Me.GetToolbarMenuStrip().Name = "pnl_VariableBtns"
-        Me.GetToolbarMenuStrip().Size = New System.Drawing.Size(60, 26)
-        Me.GetToolbarMenuStrip().TabIndex = 26
-        Me.GetToolbarMenuStrip().Text = "MenuStrip1"
-        Me.GetHelpToolTip().SetToolTip(Me.GetToolbarMenuStrip(), "Options to save, print, and copy the spreadsheet.")
+        Me.ToolbarMenuStrip.BackColor = System.Drawing.Color.FromArgb(CType(CType(235, Byte), Integer), CType(CType(235, Byte), Integer), CType(CType(235, Byte), Integer))
+        Me.ToolbarMenuStrip.Dock = System.Windows.Forms.DockStyle.Right
+        Me.ToolbarMenuStrip.Font = New System.Drawing.Font("Arial", 7.6!)
+        Me.ToolbarMenuStrip.ImageScalingSize = New System.Drawing.Size(20, 20)
+        Me.ToolbarMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DropDownMenuItem})
+        Me.ToolbarMenuStrip.LayoutStyle = System.Windows.Forms.ToolStripLayoutStyle.HorizontalStackWithOverflow
+        Me.ToolbarMenuStrip.Location = New System.Drawing.Point(188, 2)
+        Me.ToolbarMenuStrip.Name = "pnl_VariableBtns"
+        Me.ToolbarMenuStrip.Size = New System.Drawing.Size(60, 26)
+        Me.ToolbarMenuStrip.TabIndex = 26
+        Me.ToolbarMenuStrip.Text = "MenuStrip1"
+        Me.HelpToolTip.SetToolTip(Me.ToolbarMenuStrip, "Options to save, print, and copy the spreadsheet.")
         '
         'DropDownMenuItem
         '
-        Me.GetDropDownMenuItem().DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GetExportMenuItem(), Me.GetExportSeparator(), Me.GetPrintMenuItem(), Me.GetSaveMenuItem(), Me.GetSaveSeparator(), Me.GetOpenMenuItem(), Me.GetCloseMenuItem()})
-        Me.GetDropDownMenuItem().ForeColor = System.Drawing.Color.FromArgb(CType(CType(48, Byte), Integer), CType(CType(82, Byte), Integer), CType(CType(124, Byte), Integer))
-        Me.GetDropDownMenuItem().Image = Reporting.ImageResources.Arrow_Menu
-        Me.GetDropDownMenuItem().ImageAlign = System.Drawing.ContentAlignment.MiddleRight
-        Me.GetDropDownMenuItem().ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-        Me.GetDropDownMenuItem().Name = "ToolStripMenuItem_Spreadsheet"
-        Me.GetDropDownMenuItem().Size = New System.Drawing.Size(52, 22)
-        Me.GetDropDownMenuItem().Text = "Spreadsheet"
-        Me.GetDropDownMenuItem().TextImageRelation = System.Windows.Forms.TextImageRelation.TextBeforeImage
+        Me.DropDownMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ExportMenuItem, Me.ExportSeparator, Me.PrintMenuItem, Me.SaveMenuItem, Me.SaveSeparator, Me.OpenMenuItem, Me.CloseMenuItem})
+        Me.DropDownMenuItem.ForeColor = System.Drawing.Color.FromArgb(CType(CType(48, Byte), Integer), CType(CType(82, Byte), Integer), CType(CType(124, Byte), Integer))
+        Me.DropDownMenuItem.Image = Reporting.ImageResources.Arrow_Menu
+        Me.DropDownMenuItem.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.DropDownMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.DropDownMenuItem.Name = "ToolStripMenuItem_Spreadsheet"
+        Me.DropDownMenuItem.Size = New System.Drawing.Size(52, 22)
+        Me.DropDownMenuItem.Text = "Spreadsheet"
+        Me.DropDownMenuItem.TextImageRelation = System.Windows.Forms.TextImageRelation.TextBeforeImage
         '
         'ExportMenuItem (drop-down)
         '
-        Me.GetExportMenuItem().Image = Reporting.ImageResources.Select_All
-        Me.GetExportMenuItem().ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-        Me.GetExportMenuItem().Name = "mnu_SortVarList"
-        Me.GetExportMenuItem().Size = New System.Drawing.Size(286, 26)
-        Me.GetExportMenuItem().Text = "Reset to the order data was imported"
+        Me.ExportMenuItem.Image = Reporting.ImageResources.Select_All
+        Me.ExportMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.ExportMenuItem.Name = "mnu_SortVarList"
+        Me.ExportMenuItem.Size = New System.Drawing.Size(286, 26)
+        Me.ExportMenuItem.Text = "Reset to the order data was imported"
         '
         'ExportSeparator
         '
-        Me.GetExportSeparator().ForeColor = System.Drawing.SystemColors.ControlDarkDark
-        Me.GetExportSeparator().Name = "mnu_VarBySort"
-        Me.GetExportSeparator().Size = New System.Drawing.Size(283, 6)
+        Me.ExportSeparator.ForeColor = System.Drawing.SystemColors.ControlDarkDark
+        Me.ExportSeparator.Name = "mnu_VarBySort"
+        Me.ExportSeparator.Size = New System.Drawing.Size(283, 6)
         '
         'PrintMenuItem (drop-down)
         '
-        Me.GetPrintMenuItem().Image = Reporting.ImageResources.Variable_Delete
-        Me.GetPrintMenuItem().ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-        Me.GetPrintMenuItem().Name = "mnu_VarByAlpha"
-        Me.GetPrintMenuItem().Size = New System.Drawing.Size(286, 26)
-        Me.GetPrintMenuItem().Text = "Numeric Row Order"
+        Me.PrintMenuItem.Image = Reporting.ImageResources.Variable_Delete
+        Me.PrintMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.PrintMenuItem.Name = "mnu_VarByAlpha"
+        Me.PrintMenuItem.Size = New System.Drawing.Size(286, 26)
+        Me.PrintMenuItem.Text = "Numeric Row Order"
         '
         'SaveMenuItem (drop-down)
         '
-        Me.GetSaveMenuItem().Image = Reporting.ImageResources.Delete_All
-        Me.GetSaveMenuItem().ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-        Me.GetSaveMenuItem().Name = "MnuSortAllVars"
-        Me.GetSaveMenuItem().Size = New System.Drawing.Size(286, 26)
-        Me.GetSaveMenuItem().Text = "Revert To Original Order"
+        Me.SaveMenuItem.Image = Reporting.ImageResources.Delete_All
+        Me.SaveMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.SaveMenuItem.Name = "MnuSortAllVars"
+        Me.SaveMenuItem.Size = New System.Drawing.Size(286, 26)
+        Me.SaveMenuItem.Text = "Revert To Original Order"
         '
         'SaveSeparator
         '
-        Me.GetSaveSeparator().ForeColor = System.Drawing.SystemColors.ControlDarkDark
-        Me.GetSaveSeparator().Name = "VarNames_SortReverse"
-        Me.GetSaveSeparator().Size = New System.Drawing.Size(283, 6)
+        Me.SaveSeparator.ForeColor = System.Drawing.SystemColors.ControlDarkDark
+        Me.SaveSeparator.Name = "VarNames_SortReverse"
+        Me.SaveSeparator.Size = New System.Drawing.Size(283, 6)
         '
         'OpenMenuItem (drop-down)
         '
-        Me.GetOpenMenuItem().Image = Reporting.ImageResources.VarName_SortNum
-        Me.GetOpenMenuItem().ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-        Me.GetOpenMenuItem().Name = "ToolStripMenuItem18"
-        Me.GetOpenMenuItem().Size = New System.Drawing.Size(286, 26)
-        Me.GetOpenMenuItem().Text = "Revert To Original Order"
+        Me.OpenMenuItem.Image = Reporting.ImageResources.VarName_SortNum
+        Me.OpenMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.OpenMenuItem.Name = "ToolStripMenuItem18"
+        Me.OpenMenuItem.Size = New System.Drawing.Size(286, 26)
+        Me.OpenMenuItem.Text = "Revert To Original Order"
         '
         'CloseMenuItem (drop-down)
         '
-        Me.GetCloseMenuItem().Image = Reporting.ImageResources.VarName_Sort
-        Me.GetCloseMenuItem().ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-        Me.GetCloseMenuItem().Name = Reporting.StringTable.ReadString(491281)
-        Me.GetCloseMenuItem().Size = New System.Drawing.Size(286, 26)
-        Me.GetCloseMenuItem().Text = "Copy As"
+        Me.CloseMenuItem.Image = Reporting.ImageResources.VarName_Sort
+        Me.CloseMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.CloseMenuItem.Name = Reporting.StringTable.ReadString(491281)
+        Me.CloseMenuItem.Size = New System.Drawing.Size(286, 26)
+        Me.CloseMenuItem.Text = "Copy As"
         '
         'StatusLabel
         '
@@ -745,70 +844,70 @@ Partial Class VarSelFrm
         '
         'MainPanel
         '
-        Me.GetMainPanel().Dock = System.Windows.Forms.DockStyle.Bottom
-        Me.GetMainPanel().Location = New System.Drawing.Point(0, 434)
-        Me.GetMainPanel().Name = "PanelNC5"
-        Me.GetMainPanel().Size = New System.Drawing.Size(967, 15)
-        Me.GetMainPanel().TabIndex = 47
+        Me.MainPanel.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.MainPanel.Location = New System.Drawing.Point(0, 434)
+        Me.MainPanel.Name = "PanelNC5"
+        Me.MainPanel.Size = New System.Drawing.Size(967, 15)
+        Me.MainPanel.TabIndex = 47
         '
         'CurvedPanel
         '
-        Me.GetCurvedPanel().BackColor = System.Drawing.Color.FromArgb(CType(CType(235, Byte), Integer), CType(CType(235, Byte), Integer), CType(CType(235, Byte), Integer))
-        Me.GetCurvedPanel().BackColor2 = System.Drawing.Color.FromArgb(CType(CType(235, Byte), Integer), CType(CType(235, Byte), Integer), CType(CType(235, Byte), Integer))
-        Me.GetCurvedPanel().BorderColor = System.Drawing.Color.Silver
-        Me.GetCurvedPanel().BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.GetCurvedPanel().Controls.Add(Me.GetSecondButton())
-        Me.GetCurvedPanel().Curvature = 5
-        Me.GetCurvedPanel().Dock = System.Windows.Forms.DockStyle.Bottom
-        Me.GetCurvedPanel().GradientMode = RenlevoControls.LinearGradientMode.Vertical
-        Me.GetCurvedPanel().Location = New System.Drawing.Point(0, 449)
-        Me.GetCurvedPanel().Name = Reporting.StringTable.ReadString(491406)
-        Me.GetCurvedPanel().Size = New System.Drawing.Size(967, 32)
-        Me.GetCurvedPanel().TabIndex = 3003
+        Me.CurvedPanel.BackColor = System.Drawing.Color.FromArgb(CType(CType(235, Byte), Integer), CType(CType(235, Byte), Integer), CType(CType(235, Byte), Integer))
+        Me.CurvedPanel.BackColor2 = System.Drawing.Color.FromArgb(CType(CType(235, Byte), Integer), CType(CType(235, Byte), Integer), CType(CType(235, Byte), Integer))
+        Me.CurvedPanel.BorderColor = System.Drawing.Color.Silver
+        Me.CurvedPanel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.CurvedPanel.Controls.Add(Me.SecondButton)
+        Me.CurvedPanel.Curvature = 5
+        Me.CurvedPanel.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.CurvedPanel.GradientMode = RenlevoControls.LinearGradientMode.Vertical
+        Me.CurvedPanel.Location = New System.Drawing.Point(0, 449)
+        Me.CurvedPanel.Name = Reporting.StringTable.ReadString(491406)
+        Me.CurvedPanel.Size = New System.Drawing.Size(967, 32)
+        Me.CurvedPanel.TabIndex = 3003
         '
         'SecondButton
         '
-        Me.GetSecondButton().BackColor = System.Drawing.Color.Transparent
-        Me.GetSecondButton().Cursor = System.Windows.Forms.Cursors.Hand
-        Me.GetSecondButton().Dock = System.Windows.Forms.DockStyle.Top
-        Me.GetSecondButton().FlatAppearance.BorderColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer))
-        Me.GetSecondButton().FlatAppearance.BorderSize = 0
-        Me.GetSecondButton().FlatAppearance.MouseDownBackColor = System.Drawing.Color.Transparent
-        Me.GetSecondButton().FlatAppearance.MouseOverBackColor = System.Drawing.Color.Transparent
-        Me.GetSecondButton().FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.GetSecondButton().Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold)
-        Me.GetSecondButton().ForeColor = System.Drawing.Color.FromArgb(CType(CType(48, Byte), Integer), CType(CType(82, Byte), Integer), CType(CType(124, Byte), Integer))
-        Me.GetSecondButton().ImageAlign = System.Drawing.ContentAlignment.MiddleRight
-        Me.GetSecondButton().Location = New System.Drawing.Point(0, 0)
-        Me.GetSecondButton().Margin = New System.Windows.Forms.Padding(0)
-        Me.GetSecondButton().Name = "btn_PreviewShow"
-        Me.GetSecondButton().Size = New System.Drawing.Size(967, 32)
-        Me.GetSecondButton().TabIndex = 1
-        Me.GetSecondButton().Tag = ""
-        Me.GetSecondButton().Text = "Show Preview"
-        Me.GetHelpToolTip().SetToolTip(Me.GetSecondButton(), "Preview the dataset prior to importing the data.")
-        Me.GetSecondButton().UseVisualStyleBackColor = False
+        Me.SecondButton.BackColor = System.Drawing.Color.Transparent
+        Me.SecondButton.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.SecondButton.Dock = System.Windows.Forms.DockStyle.Top
+        Me.SecondButton.FlatAppearance.BorderColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.SecondButton.FlatAppearance.BorderSize = 0
+        Me.SecondButton.FlatAppearance.MouseDownBackColor = System.Drawing.Color.Transparent
+        Me.SecondButton.FlatAppearance.MouseOverBackColor = System.Drawing.Color.Transparent
+        Me.SecondButton.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.SecondButton.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold)
+        Me.SecondButton.ForeColor = System.Drawing.Color.FromArgb(CType(CType(48, Byte), Integer), CType(CType(82, Byte), Integer), CType(CType(124, Byte), Integer))
+        Me.SecondButton.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.SecondButton.Location = New System.Drawing.Point(0, 0)
+        Me.SecondButton.Margin = New System.Windows.Forms.Padding(0)
+        Me.SecondButton.Name = "btn_PreviewShow"
+        Me.SecondButton.Size = New System.Drawing.Size(967, 32)
+        Me.SecondButton.TabIndex = 1
+        Me.SecondButton.Tag = ""
+        Me.SecondButton.Text = "Show Preview"
+        Me.HelpToolTip.SetToolTip(Me.SecondButton, "Preview the dataset prior to importing the data.")
+        Me.SecondButton.UseVisualStyleBackColor = False
         '
         'SecondaryCurvedPanel
         '
-        Me.GetSecondaryCurvedPanel().BackColor = System.Drawing.Color.FromArgb(CType(CType(235, Byte), Integer), CType(CType(235, Byte), Integer), CType(CType(235, Byte), Integer))
-        Me.GetSecondaryCurvedPanel().BackColor2 = System.Drawing.Color.FromArgb(CType(CType(235, Byte), Integer), CType(CType(235, Byte), Integer), CType(CType(235, Byte), Integer))
-        Me.GetSecondaryCurvedPanel().BorderColor = System.Drawing.Color.Silver
-        Me.GetSecondaryCurvedPanel().BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.GetSecondaryCurvedPanel().Controls.Add(Me.HeaderBorderPanel)
-        Me.GetSecondaryCurvedPanel().Controls.Add(Me.GetFirstButton())
-        Me.GetSecondaryCurvedPanel().Curvature = 5
-        Me.GetSecondaryCurvedPanel().CurveMode = RenlevoControls.CornerCurveMode.Top
-        Me.GetSecondaryCurvedPanel().Dock = System.Windows.Forms.DockStyle.Fill
-        Me.GetSecondaryCurvedPanel().Location = New System.Drawing.Point(0, 0)
-        Me.GetSecondaryCurvedPanel().Name = Reporting.StringTable.ReadString(491624)
-        Me.GetSecondaryCurvedPanel().Size = New System.Drawing.Size(967, 186)
-        Me.GetSecondaryCurvedPanel().TabIndex = 0
+        Me.SecondaryCurvedPanel.BackColor = System.Drawing.Color.FromArgb(CType(CType(235, Byte), Integer), CType(CType(235, Byte), Integer), CType(CType(235, Byte), Integer))
+        Me.SecondaryCurvedPanel.BackColor2 = System.Drawing.Color.FromArgb(CType(CType(235, Byte), Integer), CType(CType(235, Byte), Integer), CType(CType(235, Byte), Integer))
+        Me.SecondaryCurvedPanel.BorderColor = System.Drawing.Color.Silver
+        Me.SecondaryCurvedPanel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.SecondaryCurvedPanel.Controls.Add(Me.HeaderBorderPanel)
+        Me.SecondaryCurvedPanel.Controls.Add(Me.FirstButton)
+        Me.SecondaryCurvedPanel.Curvature = 5
+        Me.SecondaryCurvedPanel.CurveMode = RenlevoControls.CornerCurveMode.Top
+        Me.SecondaryCurvedPanel.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SecondaryCurvedPanel.Location = New System.Drawing.Point(0, 0)
+        Me.SecondaryCurvedPanel.Name = Reporting.StringTable.ReadString(491624)
+        Me.SecondaryCurvedPanel.Size = New System.Drawing.Size(967, 186)
+        Me.SecondaryCurvedPanel.TabIndex = 0
         '
         'HeaderBorderPanel
         '
         Me.HeaderBorderPanel.BackColor = System.Drawing.Color.Silver
-        Me.HeaderBorderPanel.Controls.Add(Me.GetSpreadSheet())
+        Me.HeaderBorderPanel.Controls.Add(Me.SpreadSheet)
         Me.HeaderBorderPanel.Location = New System.Drawing.Point(0, 32)
         Me.HeaderBorderPanel.Margin = New System.Windows.Forms.Padding(4, 0, 0, 0)
         Me.HeaderBorderPanel.Name = Reporting.StringTable.ReadString(491681)
@@ -818,26 +917,26 @@ Partial Class VarSelFrm
         '
         'SpreadSheet
         '
-        Me.GetSpreadSheet().AccessibleDescription = ""
-        Me.GetSpreadSheet().AllowUndo = False
-        Me.GetSpreadSheet().AllowUserZoom = False
-        Me.GetSpreadSheet().AutoClipboard = False
-        Me.GetSpreadSheet().BorderCollapse = FarPoint.Win.Spread.BorderCollapse.Separate
-        Me.GetSpreadSheet().BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.GetSpreadSheet().CellNoteIndicatorVisible = False
-        Me.GetSpreadSheet().ClipboardOptions = FarPoint.Win.Spread.ClipboardOptions.NoHeaders
-        Me.GetSpreadSheet().ColumnSplitBoxPolicy = FarPoint.Win.Spread.SplitBoxPolicy.Never
-        Me.GetSpreadSheet().Dock = System.Windows.Forms.DockStyle.Fill
-        Me.GetSpreadSheet().EnableCrossSheetReference = False
-        Me.GetSpreadSheet().Location = New System.Drawing.Point(1, 1)
-        Me.GetSpreadSheet().Name = "Spread_Preview"
-        Me.GetSpreadSheet().RowSplitBoxPolicy = FarPoint.Win.Spread.SplitBoxPolicy.Never
-        Me.GetSpreadSheet().ScrollBarTrackPolicy = FarPoint.Win.Spread.ScrollBarTrackPolicy.Both
-        Me.GetSpreadSheet().SelectionBlockOptions = FarPoint.Win.Spread.SelectionBlockOptions.Rows
-        Me.GetSpreadSheet().Sheets.AddRange(New FarPoint.Win.Spread.SheetView() {Me.SelectionSheet})
-        Me.GetSpreadSheet().Size = New System.Drawing.Size(965, 152)
-        Me.GetSpreadSheet().SuspendAnimations = True
-        Me.GetSpreadSheet().TabIndex = 1
+        Me.SpreadSheet.AccessibleDescription = ""
+        Me.SpreadSheet.AllowUndo = False
+        Me.SpreadSheet.AllowUserZoom = False
+        Me.SpreadSheet.AutoClipboard = False
+        Me.SpreadSheet.BorderCollapse = FarPoint.Win.Spread.BorderCollapse.Separate
+        Me.SpreadSheet.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.SpreadSheet.CellNoteIndicatorVisible = False
+        Me.SpreadSheet.ClipboardOptions = FarPoint.Win.Spread.ClipboardOptions.NoHeaders
+        Me.SpreadSheet.ColumnSplitBoxPolicy = FarPoint.Win.Spread.SplitBoxPolicy.Never
+        Me.SpreadSheet.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SpreadSheet.EnableCrossSheetReference = False
+        Me.SpreadSheet.Location = New System.Drawing.Point(1, 1)
+        Me.SpreadSheet.Name = "Spread_Preview"
+        Me.SpreadSheet.RowSplitBoxPolicy = FarPoint.Win.Spread.SplitBoxPolicy.Never
+        Me.SpreadSheet.ScrollBarTrackPolicy = FarPoint.Win.Spread.ScrollBarTrackPolicy.Both
+        Me.SpreadSheet.SelectionBlockOptions = FarPoint.Win.Spread.SelectionBlockOptions.Rows
+        Me.SpreadSheet.Sheets.AddRange(New FarPoint.Win.Spread.SheetView() {Me.SelectionSheet})
+        Me.SpreadSheet.Size = New System.Drawing.Size(965, 152)
+        Me.SpreadSheet.SuspendAnimations = True
+        Me.SpreadSheet.TabIndex = 1
         '
         'SelectionSheet
         '
@@ -867,26 +966,26 @@ Partial Class VarSelFrm
         '
         'FirstButton
         '
-        Me.GetFirstButton().BackColor = System.Drawing.Color.Transparent
-        Me.GetFirstButton().Cursor = System.Windows.Forms.Cursors.Hand
-        Me.GetFirstButton().Dock = System.Windows.Forms.DockStyle.Top
-        Me.GetFirstButton().FlatAppearance.BorderColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer))
-        Me.GetFirstButton().FlatAppearance.BorderSize = 0
-        Me.GetFirstButton().FlatAppearance.MouseDownBackColor = System.Drawing.Color.Transparent
-        Me.GetFirstButton().FlatAppearance.MouseOverBackColor = System.Drawing.Color.Transparent
-        Me.GetFirstButton().FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.GetFirstButton().Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold)
-        Me.GetFirstButton().ForeColor = System.Drawing.Color.FromArgb(CType(CType(48, Byte), Integer), CType(CType(82, Byte), Integer), CType(CType(124, Byte), Integer))
-        Me.GetFirstButton().ImageAlign = System.Drawing.ContentAlignment.MiddleRight
-        Me.GetFirstButton().Location = New System.Drawing.Point(0, 0)
-        Me.GetFirstButton().Margin = New System.Windows.Forms.Padding(0)
-        Me.GetFirstButton().Name = "btn_ClosePreview"
-        Me.GetFirstButton().Size = New System.Drawing.Size(967, 32)
-        Me.GetFirstButton().TabIndex = 0
-        Me.GetFirstButton().Tag = ""
-        Me.GetFirstButton().Text = "Show Preview"
-        Me.GetHelpToolTip().SetToolTip(Me.GetFirstButton(), "Hides the preview.")
-        Me.GetFirstButton().UseVisualStyleBackColor = False
+        Me.FirstButton.BackColor = System.Drawing.Color.Transparent
+        Me.FirstButton.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.FirstButton.Dock = System.Windows.Forms.DockStyle.Top
+        Me.FirstButton.FlatAppearance.BorderColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.FirstButton.FlatAppearance.BorderSize = 0
+        Me.FirstButton.FlatAppearance.MouseDownBackColor = System.Drawing.Color.Transparent
+        Me.FirstButton.FlatAppearance.MouseOverBackColor = System.Drawing.Color.Transparent
+        Me.FirstButton.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.FirstButton.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold)
+        Me.FirstButton.ForeColor = System.Drawing.Color.FromArgb(CType(CType(48, Byte), Integer), CType(CType(82, Byte), Integer), CType(CType(124, Byte), Integer))
+        Me.FirstButton.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.FirstButton.Location = New System.Drawing.Point(0, 0)
+        Me.FirstButton.Margin = New System.Windows.Forms.Padding(0)
+        Me.FirstButton.Name = "btn_ClosePreview"
+        Me.FirstButton.Size = New System.Drawing.Size(967, 32)
+        Me.FirstButton.TabIndex = 0
+        Me.FirstButton.Tag = ""
+        Me.FirstButton.Text = "Show Preview"
+        Me.HelpToolTip.SetToolTip(Me.FirstButton, "Hides the preview.")
+        Me.FirstButton.UseVisualStyleBackColor = False
         '
         'ListPanel
         '
@@ -900,7 +999,7 @@ Partial Class VarSelFrm
         'OptionsPanel
         '
         Me.OptionsPanel.Controls.Add(Me.PrimaryButton)
-        Me.OptionsPanel.Controls.Add(Me.GetContextMenuStrip())
+        Me.OptionsPanel.Controls.Add(Me.ContextMenuStrip)
         Me.OptionsPanel.Controls.Add(Me.SecondaryButton)
         Me.OptionsPanel.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.OptionsPanel.Location = New System.Drawing.Point(5, 709)
@@ -922,23 +1021,23 @@ Partial Class VarSelFrm
         '
         'ContextMenuStrip
         '
-        Me.GetContextMenuStrip().BackColor = System.Drawing.Color.WhiteSmoke
-        Me.GetContextMenuStrip().Dock = System.Windows.Forms.DockStyle.None
-        Me.GetContextMenuStrip().Font = New System.Drawing.Font("Arial", 7.6!)
-        Me.GetContextMenuStrip().ImageScalingSize = New System.Drawing.Size(20, 20)
-        Me.GetContextMenuStrip().Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ViewMenu})
-        Me.GetContextMenuStrip().LayoutStyle = System.Windows.Forms.ToolStripLayoutStyle.HorizontalStackWithOverflow
-        Me.GetContextMenuStrip().Location = New System.Drawing.Point(0, 11)
-        Me.GetContextMenuStrip().Name = "MenuStrip_SpreadsheetExpand"
-        Me.GetContextMenuStrip().Padding = New System.Windows.Forms.Padding(0, 2, 0, 2)
-        Me.GetContextMenuStrip().Size = New System.Drawing.Size(96, 24)
-        Me.GetContextMenuStrip().TabIndex = 28
-        Me.GetContextMenuStrip().Text = "MenuStrip1"
-        Me.GetHelpToolTip().SetToolTip(Me.GetContextMenuStrip(), Reporting.StringTable.ReadString(491847))
+        Me.ContextMenuStrip.BackColor = System.Drawing.Color.WhiteSmoke
+        Me.ContextMenuStrip.Dock = System.Windows.Forms.DockStyle.None
+        Me.ContextMenuStrip.Font = New System.Drawing.Font("Arial", 7.6!)
+        Me.ContextMenuStrip.ImageScalingSize = New System.Drawing.Size(20, 20)
+        Me.ContextMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ViewMenu})
+        Me.ContextMenuStrip.LayoutStyle = System.Windows.Forms.ToolStripLayoutStyle.HorizontalStackWithOverflow
+        Me.ContextMenuStrip.Location = New System.Drawing.Point(0, 11)
+        Me.ContextMenuStrip.Name = "MenuStrip_SpreadsheetExpand"
+        Me.ContextMenuStrip.Padding = New System.Windows.Forms.Padding(0, 2, 0, 2)
+        Me.ContextMenuStrip.Size = New System.Drawing.Size(96, 24)
+        Me.ContextMenuStrip.TabIndex = 28
+        Me.ContextMenuStrip.Text = "MenuStrip1"
+        Me.HelpToolTip.SetToolTip(Me.ContextMenuStrip, Reporting.StringTable.ReadString(491847))
         '
         'ViewMenu
         '
-        Me.ViewMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.HelpMenuItem, Me.ZoomMenuItem, Me.GetPrimarySeparator(), Me.GetSecondaryMenuItem(), Me.GetTertiaryMenuItem()})
+        Me.ViewMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.HelpMenuItem, Me.ZoomMenuItem, Me.PrimarySeparator, Me.SecondaryMenuItem, Me.TertiaryMenuItem})
         Me.ViewMenu.ForeColor = System.Drawing.Color.FromArgb(CType(CType(48, Byte), Integer), CType(CType(82, Byte), Integer), CType(CType(124, Byte), Integer))
         Me.ViewMenu.Image = Reporting.ImageResources.Arrow_Menu
         Me.ViewMenu.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -965,22 +1064,22 @@ Partial Class VarSelFrm
         '
         'PrimarySeparator
         '
-        Me.GetPrimarySeparator().Name = "mnu_SpreadRestore"
-        Me.GetPrimarySeparator().Size = New System.Drawing.Size(396, 6)
+        Me.PrimarySeparator.Name = "mnu_SpreadRestore"
+        Me.PrimarySeparator.Size = New System.Drawing.Size(396, 6)
         '
         'SecondaryMenuItem
         '
-        Me.GetSecondaryMenuItem().ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-        Me.GetSecondaryMenuItem().Name = "ToolStripMenuItem2"
-        Me.GetSecondaryMenuItem().Size = New System.Drawing.Size(399, 22)
-        Me.GetSecondaryMenuItem().Text = "Restore Spreadsheet Size"
+        Me.SecondaryMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.SecondaryMenuItem.Name = "ToolStripMenuItem2"
+        Me.SecondaryMenuItem.Size = New System.Drawing.Size(399, 22)
+        Me.SecondaryMenuItem.Text = "Restore Spreadsheet Size"
         '
         'TertiaryMenuItem
         '
-        Me.GetTertiaryMenuItem().ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-        Me.GetTertiaryMenuItem().Name = "mnu_SpreadExpand_CopyClose"
-        Me.GetTertiaryMenuItem().Size = New System.Drawing.Size(399, 22)
-        Me.GetTertiaryMenuItem().Text = "Expand Spreadsheet and Close"
+        Me.TertiaryMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.TertiaryMenuItem.Name = "mnu_SpreadExpand_CopyClose"
+        Me.TertiaryMenuItem.Size = New System.Drawing.Size(399, 22)
+        Me.TertiaryMenuItem.Text = "Expand Spreadsheet and Close"
         '
         'SecondaryButton
         '
@@ -996,7 +1095,7 @@ Partial Class VarSelFrm
         '
         'HelpToolTip
         '
-        Me.GetHelpToolTip().AutomaticDelay = 1500
+        Me.HelpToolTip.AutomaticDelay = 1500
         '
         'VarSelFrm
         '
@@ -1006,7 +1105,7 @@ Partial Class VarSelFrm
         MyBase.CancelButton = Me.PrimaryButton
         Me.ClientSize = New System.Drawing.Size(999, 754)
         Me.Controls.Add(Me.FormBackPanel)
-        Me.MainMenuStrip = Me.GetMainMenuStrip()
+        Me.MainMenuStrip = Me.MainMenuStrip
         Me.MinimizeBox = False
         Me.Name = "VarSelFrm"
         Me.ShowIcon = False
@@ -1016,9 +1115,9 @@ Partial Class VarSelFrm
         Me.BlueBorderPanel.ResumeLayout(False)
         Me.ContentPanel.ResumeLayout(False)
         Me.ContentPanel.PerformLayout()
-        Me.GetMainSplitContainer().Panel1.ResumeLayout(False)
-        Me.GetMainSplitContainer().Panel2.ResumeLayout(False)
-        Me.GetMainSplitContainer().ResumeLayout(False)
+        Me.MainSplitContainer.Panel1.ResumeLayout(False)
+        Me.MainSplitContainer.Panel2.ResumeLayout(False)
+        Me.MainSplitContainer.ResumeLayout(False)
         Me.HeaderPanel.ResumeLayout(False)
         Me.CurvedSidePanel.ResumeLayout(False)
         Me.CurvedSidePanel.PerformLayout()
@@ -1027,12 +1126,12 @@ Partial Class VarSelFrm
         Me.DetailPanel.PerformLayout()
         Me.MainMenu().ResumeLayout(False)
         Me.MainMenu().PerformLayout()
-        Me.GetFileMenuStrip().ResumeLayout(False)
-        Me.GetFileMenuStrip().PerformLayout()
-        Me.GetEditMenuStrip().ResumeLayout(False)
-        Me.GetEditMenuStrip().PerformLayout()
-        Me.GetMainMenuStrip().ResumeLayout(False)
-        Me.GetMainMenuStrip().PerformLayout()
+        Me.FileMenuStrip.ResumeLayout(False)
+        Me.FileMenuStrip.PerformLayout()
+        Me.EditMenuStrip.ResumeLayout(False)
+        Me.EditMenuStrip.PerformLayout()
+        Me.MainMenuStrip.ResumeLayout(False)
+        Me.MainMenuStrip.PerformLayout()
         Me.FooterPanel.ResumeLayout(False)
         Me.CurvedDetailPanel.ResumeLayout(False)
         Me.CurvedDetailPanel.PerformLayout()
@@ -1041,20 +1140,530 @@ Partial Class VarSelFrm
         Me.CurvedStatusPanel.ResumeLayout(False)
         Me.LegendPanel.ResumeLayout(False)
         Me.LegendPanel.PerformLayout()
-        Me.GetToolbarMenuStrip().ResumeLayout(False)
-        Me.GetToolbarMenuStrip().PerformLayout()
-        Me.GetCurvedPanel().ResumeLayout(False)
-        Me.GetSecondaryCurvedPanel().ResumeLayout(False)
+        Me.ToolbarMenuStrip.ResumeLayout(False)
+        Me.ToolbarMenuStrip.PerformLayout()
+        Me.CurvedPanel.ResumeLayout(False)
+        Me.SecondaryCurvedPanel.ResumeLayout(False)
         Me.HeaderBorderPanel.ResumeLayout(False)
-        CType(Me.GetSpreadSheet(), System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.SpreadSheet, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.SelectionSheet, System.ComponentModel.ISupportInitialize).EndInit()
         Me.OptionsPanel.ResumeLayout(False)
         Me.OptionsPanel.PerformLayout()
-        Me.GetContextMenuStrip().ResumeLayout(False)
-        Me.GetContextMenuStrip().PerformLayout()
+        Me.ContextMenuStrip.ResumeLayout(False)
+        Me.ContextMenuStrip.PerformLayout()
+        '
+        'PanelFormBack1
+        '
+        Me.PanelFormBack1.Name = "PanelFormBack1"
+        Me.Controls.Add(Me.PanelFormBack1)
+        '
+        'Btn_Cancel
+        '
+        Me.Btn_Cancel.Name = "Btn_Cancel"
+        Me.Controls.Add(Me.Btn_Cancel)
+        '
+        'Btn_OK
+        '
+        Me.Btn_OK.Name = "Btn_OK"
+        Me.Controls.Add(Me.Btn_OK)
+        '
+        'PanelBlueBorder1
+        '
+        Me.PanelBlueBorder1.Name = "PanelBlueBorder1"
+        Me.Controls.Add(Me.PanelBlueBorder1)
+        '
+        'PanelNC1
+        '
+        Me.PanelNC1.Name = "PanelNC1"
+        Me.Controls.Add(Me.PanelNC1)
+        '
+        'PanelNC3
+        '
+        Me.PanelNC3.Name = "PanelNC3"
+        Me.Controls.Add(Me.PanelNC3)
+        '
+        'Panel_Buttons
+        '
+        Me.Panel_Buttons.Name = "Panel_Buttons"
+        Me.Controls.Add(Me.Panel_Buttons)
+        '
+        'Btn_MoveTop
+        '
+        Me.Btn_MoveTop.Name = "Btn_MoveTop"
+        Me.Controls.Add(Me.Btn_MoveTop)
+        '
+        'Panel_TopBack
+        '
+        Me.Panel_TopBack.Name = "Panel_TopBack"
+        Me.Controls.Add(Me.Panel_TopBack)
+        '
+        'Panel_SpreadBack
+        '
+        Me.Panel_SpreadBack.Name = "Panel_SpreadBack"
+        Me.Controls.Add(Me.Panel_SpreadBack)
+        '
+        'Btn_MoveBottom
+        '
+        Me.Btn_MoveBottom.Name = "Btn_MoveBottom"
+        Me.Controls.Add(Me.Btn_MoveBottom)
+        '
+        'Btn_DeleteVar
+        '
+        Me.Btn_DeleteVar.Name = "Btn_DeleteVar"
+        Me.Controls.Add(Me.Btn_DeleteVar)
+        '
+        'Btn_MoveUp
+        '
+        Me.Btn_MoveUp.Name = "Btn_MoveUp"
+        Me.Controls.Add(Me.Btn_MoveUp)
+        '
+        'Btn_MoveDown
+        '
+        Me.Btn_MoveDown.Name = "Btn_MoveDown"
+        Me.Controls.Add(Me.Btn_MoveDown)
+        '
+        'Btn_DeleteAll
+        '
+        Me.Btn_DeleteAll.Name = "Btn_DeleteAll"
+        Me.Controls.Add(Me.Btn_DeleteAll)
+        '
+        'Label_Title
+        '
+        Me.Label_Title.Name = "Label_Title"
+        Me.Controls.Add(Me.Label_Title)
+        '
+        'Panel_AddVarsBtns
+        '
+        Me.Panel_AddVarsBtns.Name = "Panel_AddVarsBtns"
+        Me.Controls.Add(Me.Panel_AddVarsBtns)
+        '
+        'PanelCurved_Columns
+        '
+        Me.PanelCurved_Columns.Name = "PanelCurved_Columns"
+        Me.Controls.Add(Me.PanelCurved_Columns)
+        '
+        'PanelCurved_Vars
+        '
+        Me.PanelCurved_Vars.Name = "PanelCurved_Vars"
+        Me.Controls.Add(Me.PanelCurved_Vars)
+        '
+        'PanelNC4
+        '
+        Me.PanelNC4.Name = "PanelNC4"
+        Me.Controls.Add(Me.PanelNC4)
+        '
+        'PanelCurved_SelectedVars
+        '
+        Me.PanelCurved_SelectedVars.Name = "PanelCurved_SelectedVars"
+        Me.Controls.Add(Me.PanelCurved_SelectedVars)
+        '
+        'PanelCurvedNC5
+        '
+        Me.PanelCurvedNC5.Name = "PanelCurvedNC5"
+        Me.Controls.Add(Me.PanelCurvedNC5)
+        '
+        'PanelNC15
+        '
+        Me.PanelNC15.Name = "PanelNC15"
+        Me.Controls.Add(Me.PanelNC15)
+        '
+        'LabelNC2
+        '
+        Me.LabelNC2.Name = "LabelNC2"
+        Me.Controls.Add(Me.LabelNC2)
+        '
+        'PanelCurvedNC6
+        '
+        Me.PanelCurvedNC6.Name = "PanelCurvedNC6"
+        Me.Controls.Add(Me.PanelCurvedNC6)
+        '
+        'PanelNC16
+        '
+        Me.PanelNC16.Name = "PanelNC16"
+        Me.Controls.Add(Me.PanelNC16)
+        '
+        'PanelNC17
+        '
+        Me.PanelNC17.Name = "PanelNC17"
+        Me.Controls.Add(Me.PanelNC17)
+        '
+        'PanelNC18
+        '
+        Me.PanelNC18.Name = "PanelNC18"
+        Me.Controls.Add(Me.PanelNC18)
+        '
+        'PanelNC19
+        '
+        Me.PanelNC19.Name = "PanelNC19"
+        Me.Controls.Add(Me.PanelNC19)
+        '
+        'Menu_View
+        '
+        Me.MenuEdit.Items.Add(Me.Menu_View)
+        Me.Menu_View.Name = "Menu_View"
+        '
+        'Menu_View_ShowOnlyEmpty
+        '
+        Me.MenuEdit.Items.Add(Me.Menu_View_ShowOnlyEmpty)
+        Me.Menu_View_ShowOnlyEmpty.Name = "Menu_View_ShowOnlyEmpty"
+        '
+        'Menu_View_ShowSelected
+        '
+        Me.MenuEdit.Items.Add(Me.Menu_View_ShowSelected)
+        Me.Menu_View_ShowSelected.Name = "Menu_View_ShowSelected"
+        '
+        'Menu_View_ShowColNumbers
+        '
+        Me.MenuEdit.Items.Add(Me.Menu_View_ShowColNumbers)
+        Me.Menu_View_ShowColNumbers.Name = "Menu_View_ShowColNumbers"
+        '
+        'Menu_View_ShowColLabels
+        '
+        Me.MenuEdit.Items.Add(Me.Menu_View_ShowColLabels)
+        Me.Menu_View_ShowColLabels.Name = "Menu_View_ShowColLabels"
+        '
+        'ToolStripMenuItem4
+        '
+        Me.ToolbarMenuStrip.Items.Add(Me.ToolStripMenuItem4)
+        Me.ToolStripMenuItem4.Name = "ToolStripMenuItem4"
+        '
+        'Menu_View_Sort123
+        '
+        Me.MenuEdit.Items.Add(Me.Menu_View_Sort123)
+        Me.Menu_View_Sort123.Name = "Menu_View_Sort123"
+        '
+        'Menu_View_SortABC
+        '
+        Me.MenuEdit.Items.Add(Me.Menu_View_SortABC)
+        Me.Menu_View_SortABC.Name = "Menu_View_SortABC"
+        '
+        'Menu_Format
+        '
+        Me.MenuEdit.Items.Add(Me.Menu_Format)
+        Me.Menu_Format.Name = "Menu_Format"
+        '
+        'Menu_Format_Collapsed
+        '
+        Me.MenuEdit.Items.Add(Me.Menu_Format_Collapsed)
+        Me.Menu_Format_Collapsed.Name = "Menu_Format_Collapsed"
+        '
+        'Menu_Format_Expanded
+        '
+        Me.MenuEdit.Items.Add(Me.Menu_Format_Expanded)
+        Me.Menu_Format_Expanded.Name = "Menu_Format_Expanded"
+        '
+        'ToolStripSeparator1
+        '
+        Me.ToolbarMenuStrip.Items.Add(Me.ToolStripSeparator1)
+        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
+        '
+        'Menu_Format_Names
+        '
+        Me.MenuEdit.Items.Add(Me.Menu_Format_Names)
+        Me.Menu_Format_Names.Name = "Menu_Format_Names"
+        '
+        'Menu_Format_Numbers
+        '
+        Me.MenuEdit.Items.Add(Me.Menu_Format_Numbers)
+        Me.Menu_Format_Numbers.Name = "Menu_Format_Numbers"
+        '
+        'SplitContainerNC1
+        '
+        Me.SplitContainerNC1.Name = "SplitContainerNC1"
+        Me.Controls.Add(Me.SplitContainerNC1)
+        '
+        'PanelCurved_DataPreview_Closed
+        '
+        Me.PanelCurved_DataPreview_Closed.Name = "PanelCurved_DataPreview_Closed"
+        Me.Controls.Add(Me.PanelCurved_DataPreview_Closed)
+        '
+        'ListBox_Vars
+        '
+        Me.ListBox_Vars.Name = "ListBox_Vars"
+        Me.Controls.Add(Me.ListBox_Vars)
+        '
+        'FPSPreview
+        '
+        Me.FPSPreview.Name = "FPSPreview"
+        Me.Controls.Add(Me.FPSPreview)
+        '
+        'ListBox_SelectedVars
+        '
+        Me.ListBox_SelectedVars.Name = "ListBox_SelectedVars"
+        Me.Controls.Add(Me.ListBox_SelectedVars)
+        '
+        'FormatMenu
+        '
+        Me.FormatMenu.Name = "FormatMenu"
+        Me.Controls.Add(Me.FormatMenu)
+        '
+        'Btn_DataPreview_Open
+        '
+        Me.Btn_DataPreview_Open.Name = "Btn_DataPreview_Open"
+        Me.Controls.Add(Me.Btn_DataPreview_Open)
+        '
+        'Btn_DataPreview_Closed
+        '
+        Me.Btn_DataPreview_Closed.Name = "Btn_DataPreview_Closed"
+        Me.Controls.Add(Me.Btn_DataPreview_Closed)
+        '
+        'Panel_DataPreview_Separator
+        '
+        Me.Panel_DataPreview_Separator.Name = "Panel_DataPreview_Separator"
+        Me.Controls.Add(Me.Panel_DataPreview_Separator)
+        '
+        'PanelCurved_DataPreview_Open
+        '
+        Me.PanelCurved_DataPreview_Open.Name = "PanelCurved_DataPreview_Open"
+        Me.Controls.Add(Me.PanelCurved_DataPreview_Open)
+        '
+        'Btn_Add
+        '
+        Me.Btn_Add.Name = "Btn_Add"
+        Me.Controls.Add(Me.Btn_Add)
+        '
+        'MenuEdit
+        '
+        Me.MenuEdit.Name = "MenuEdit"
+        Me.Controls.Add(Me.MenuEdit)
+        '
+        'Menu_Edit
+        '
+        Me.MenuEdit.Items.Add(Me.Menu_Edit)
+        Me.Menu_Edit.Name = "Menu_Edit"
+        '
+        'Menu_Edit_SelectAll
+        '
+        Me.MenuEdit.Items.Add(Me.Menu_Edit_SelectAll)
+        Me.Menu_Edit_SelectAll.Name = "Menu_Edit_SelectAll"
+        '
+        'ToolStripSeparator2
+        '
+        Me.ToolbarMenuStrip.Items.Add(Me.ToolStripSeparator2)
+        Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
+        '
+        'Menu_Edit_Clear
+        '
+        Me.MenuEdit.Items.Add(Me.Menu_Edit_Clear)
+        Me.Menu_Edit_Clear.Name = "Menu_Edit_Clear"
+        '
+        'Menu_Edit_ClearAll
+        '
+        Me.MenuEdit.Items.Add(Me.Menu_Edit_ClearAll)
+        Me.Menu_Edit_ClearAll.Name = "Menu_Edit_ClearAll"
+        '
+        'ToolStripSeparator5
+        '
+        Me.ToolbarMenuStrip.Items.Add(Me.ToolStripSeparator5)
+        Me.ToolStripSeparator5.Name = "ToolStripSeparator5"
+        '
+        'Menu_Edit_Sort123
+        '
+        Me.MenuEdit.Items.Add(Me.Menu_Edit_Sort123)
+        Me.Menu_Edit_Sort123.Name = "Menu_Edit_Sort123"
+        '
+        'Menu_Edit_SortABC
+        '
+        Me.MenuEdit.Items.Add(Me.Menu_Edit_SortABC)
+        Me.Menu_Edit_SortABC.Name = "Menu_Edit_SortABC"
+        '
+        'Menu_View_ShowEmpty
+        '
+        Me.MenuEdit.Items.Add(Me.Menu_View_ShowEmpty)
+        Me.Menu_View_ShowEmpty.Name = "Menu_View_ShowEmpty"
+        '
+        'MenuStrip2
+        '
+        Me.MenuStrip2.Name = "MenuStrip2"
+        Me.Controls.Add(Me.MenuStrip2)
+        '
+        'Menu_Columns_Down
+        '
+        Me.MenuEdit.Items.Add(Me.Menu_Columns_Down)
+        Me.Menu_Columns_Down.Name = "Menu_Columns_Down"
+        '
+        'MenuStrip1
+        '
+        Me.MenuStrip1.Name = "MenuStrip1"
+        Me.Controls.Add(Me.MenuStrip1)
+        '
+        'Menu_Columns_Up
+        '
+        Me.MenuEdit.Items.Add(Me.Menu_Columns_Up)
+        Me.Menu_Columns_Up.Name = "Menu_Columns_Up"
+        '
+        'MenuStrip3
+        '
+        Me.MenuStrip3.Name = "MenuStrip3"
+        Me.Controls.Add(Me.MenuStrip3)
+        '
+        'Menu_Clear_Selected
+        '
+        Me.MenuEdit.Items.Add(Me.Menu_Clear_Selected)
+        Me.Menu_Clear_Selected.Name = "Menu_Clear_Selected"
+        '
+        'Btn_Replace
+        '
+        Me.Btn_Replace.Name = "Btn_Replace"
+        Me.Controls.Add(Me.Btn_Replace)
+        '
+        'menuFormatExpanded
+        '
+        Me.MenuEdit.Items.Add(Me.menuFormatExpanded)
+        Me.menuFormatExpanded.Name = "menuFormatExpanded"
+        '
+        'separator1
+        '
+        Me.ViewMenu.Items.Add(Me.separator1)
+        Me.separator1.Name = "separator1"
+        '
+        'menuFormatNames
+        '
+        Me.MenuEdit.Items.Add(Me.menuFormatNames)
+        Me.menuFormatNames.Name = "menuFormatNames"
+        '
+        'menuFormatNumbers
+        '
+        Me.MenuEdit.Items.Add(Me.menuFormatNumbers)
+        Me.menuFormatNumbers.Name = "menuFormatNumbers"
+        '
+        'splitContainer1
+        '
+        Me.splitContainer1.Name = "splitContainer1"
+        Me.Controls.Add(Me.splitContainer1)
+        '
+        'panelCurvedDataPreviewClosed
+        '
+        Me.panelCurvedDataPreviewClosed.Name = "panelCurvedDataPreviewClosed"
+        Me.Controls.Add(Me.panelCurvedDataPreviewClosed)
+        '
+        'listBoxVars
+        '
+        Me.listBoxVars.Name = "listBoxVars"
+        Me.Controls.Add(Me.listBoxVars)
+        '
+        'preview
+        '
+        Me.preview.Name = "preview"
+        Me.Controls.Add(Me.preview)
+        '
+        'listBoxSelectedVars
+        '
+        Me.listBoxSelectedVars.Name = "listBoxSelectedVars"
+        Me.Controls.Add(Me.listBoxSelectedVars)
+        '
+        'btnDataPreviewOpen
+        '
+        Me.btnDataPreviewOpen.Name = "btnDataPreviewOpen"
+        Me.Controls.Add(Me.btnDataPreviewOpen)
+        '
+        'btnDataPreviewClosed
+        '
+        Me.btnDataPreviewClosed.Name = "btnDataPreviewClosed"
+        Me.Controls.Add(Me.btnDataPreviewClosed)
+        '
+        'panelDataPreviewSeparator
+        '
+        Me.panelDataPreviewSeparator.Name = "panelDataPreviewSeparator"
+        Me.Controls.Add(Me.panelDataPreviewSeparator)
+        '
+        'panelCurvedDataPreviewOpen
+        '
+        Me.panelCurvedDataPreviewOpen.Name = "panelCurvedDataPreviewOpen"
+        Me.Controls.Add(Me.panelCurvedDataPreviewOpen)
+        '
+        'btnAdd
+        '
+        Me.btnAdd.Name = "btnAdd"
+        Me.Controls.Add(Me.btnAdd)
+        '
+        'editMenu
+        '
+        Me.editMenu.Name = "editMenu"
+        Me.Controls.Add(Me.editMenu)
+        '
+        'menuEditSelectAll
+        '
+        Me.MenuEdit.Items.Add(Me.menuEditSelectAll)
+        Me.menuEditSelectAll.Name = "menuEditSelectAll"
+        '
+        'separator2
+        '
+        Me.ViewMenu.Items.Add(Me.separator2)
+        Me.separator2.Name = "separator2"
+        '
+        'menuEditClear
+        '
+        Me.MenuEdit.Items.Add(Me.menuEditClear)
+        Me.menuEditClear.Name = "menuEditClear"
+        '
+        'menuEditClearAll
+        '
+        Me.MenuEdit.Items.Add(Me.menuEditClearAll)
+        Me.menuEditClearAll.Name = "menuEditClearAll"
+        '
+        'separator5
+        '
+        Me.ViewMenu.Items.Add(Me.separator5)
+        Me.separator5.Name = "separator5"
+        '
+        'menuEditSort123
+        '
+        Me.MenuEdit.Items.Add(Me.menuEditSort123)
+        Me.menuEditSort123.Name = "menuEditSort123"
+        '
+        'menuEditSortAbc
+        '
+        Me.MenuEdit.Items.Add(Me.menuEditSortAbc)
+        Me.menuEditSortAbc.Name = "menuEditSortAbc"
+        '
+        'menuViewShowEmpty
+        '
+        Me.MenuEdit.Items.Add(Me.menuViewShowEmpty)
+        Me.menuViewShowEmpty.Name = "menuViewShowEmpty"
+        '
+        'menuColumnsDown
+        '
+        Me.MenuEdit.Items.Add(Me.menuColumnsDown)
+        Me.menuColumnsDown.Name = "menuColumnsDown"
+        '
+        'menuColumnsUp
+        '
+        Me.MenuEdit.Items.Add(Me.menuColumnsUp)
+        Me.menuColumnsUp.Name = "menuColumnsUp"
+        '
+        'ViewMenuItem
+        '
+        Me.ViewMenu.Items.Add(Me.ViewMenuItem)
+        Me.ViewMenuItem.Name = "ViewMenuItem"
         Me.ResumeLayout(False)
 
     End Sub
 
+
+    Friend WithEvents ContextMenuStrip As System.Windows.Forms.MenuStrip
+    Friend WithEvents ViewMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CloseButton As RenlevoControls.ButtonNC
+    Friend WithEvents DropDownMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainSplitContainer As RenlevoControls.SplitContainerNC
+    Friend WithEvents CurvedPanel As RenlevoControls.PanelCurvedNC
+    Friend WithEvents MainPanel As RenlevoControls.PanelNC
+    Friend WithEvents SelectionListBox As RenlevoControls.ListBoxNC
+    Friend WithEvents SecondaryListBox As RenlevoControls.ListBoxNC
+    Friend WithEvents SpreadSheet As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents SecondaryMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TertiaryMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrimarySeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FirstButton As RenlevoControls.ButtonNC
+    Friend WithEvents SecondaryCurvedPanel As RenlevoControls.PanelCurvedNC
+    Friend WithEvents SecondButton As RenlevoControls.ButtonNC
+    Friend WithEvents FileMenuStrip As System.Windows.Forms.MenuStrip
+    Friend WithEvents EditMenuStrip As System.Windows.Forms.MenuStrip
+    Friend WithEvents MainMenuStrip As System.Windows.Forms.MenuStrip
+    Friend WithEvents ToolbarMenuStrip As System.Windows.Forms.MenuStrip
+    Friend WithEvents ExportSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SaveSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PrimaryMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpToolTip As RenlevoControls.ToolTipNC
 End Class
 End Namespace

@@ -59,7 +59,7 @@ Partial Public NotInheritable Class VarSelFrm
     Friend WithEvents ListBox_Vars As RenlevoControls.ListBoxNC
     Friend WithEvents FPSPreview As FarPoint.Win.Spread.FpSpread
     Friend WithEvents ListBox_SelectedVars As RenlevoControls.ListBoxNC
-    Friend WithEvents ViewMenu As System.Windows.Forms.MenuStrip
+    Friend WithEvents ViewMenu As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents FormatMenu As System.Windows.Forms.MenuStrip
     Friend WithEvents Btn_DataPreview_Open As RenlevoControls.ButtonNC
     Friend WithEvents Btn_DataPreview_Closed As RenlevoControls.ButtonNC
