@@ -4,6 +4,66 @@ Partial Class SpreadUnStackDataFrm
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.CloseButton = New RenlevoControls.ButtonNC()
+        Me.ApplyButton = New RenlevoControls.ButtonNC()
+        Me.FormBackPanel = New RenlevoControls.PanelFormBack()
+        Me.MainPanel = New RenlevoControls.PanelNC()
+        Me.BlueBorderPanel = New RenlevoControls.PanelBlueBorder()
+        Me.TitlePanel = New RenlevoControls.PanelLabelTop()
+        Me.UnstackingOptionsPanel = New RenlevoControls.PanelNC()
+        Me.ResultColumnsPanel = New RenlevoControls.PanelNC()
+        Me.FirstResultVarButton = New RenlevoControls.ButtonNC()
+        Me.FirstResultVarTextBox = New RenlevoControls.TextBoxWatermarkNC()
+        Me.FirstHeadingUnderline = New RenlevoControls.HeadingUnderline()
+        Me.FirstResultVarLabel = New RenlevoControls.LabelNC()
+        Me.TypePanel = New RenlevoControls.PanelNC()
+        Me.UnstackByColumnRadio = New RenlevoControls.RadioButtonNC()
+        Me.UnstackByRowRadio = New RenlevoControls.RadioButtonNC()
+        Me.ResultExLabel = New RenlevoControls.LabelNC()
+        Me.SixthLabel = New RenlevoControls.LabelNC()
+        Me.FifthLabel = New RenlevoControls.LabelNC()
+        Me.EighthLabel = New RenlevoControls.LabelNC()
+        Me.SecondHeadingUnderline = New RenlevoControls.HeadingUnderline()
+        Me.UnstackColumnsButton = New RenlevoControls.ButtonNC()
+        Me.UnstackColumnsTextBox = New RenlevoControls.TextBoxWatermarkNC()
+        Me.UnstackColumnsLabel = New RenlevoControls.LabelNC()
+        Me.ColumnCountLabel = New RenlevoControls.LabelNC()
+        Me.ResultColumnsSpinBox = New RenlevoControls.SpinBoxNC()
+        Me.ThirdHeadingUnderline = New RenlevoControls.HeadingUnderline()
+        Me.GroupingHintLabel = New RenlevoControls.LabelNC()
+        Me.ThirdLabel = New RenlevoControls.LabelNC()
+        Me.FourthLabel = New RenlevoControls.LabelNC()
+        Me.TwelfthLabel = New RenlevoControls.LabelNC()
+        Me.ThirteenthLabel = New RenlevoControls.LabelNC()
+        Me.UnstackByGroupRadio = New RenlevoControls.RadioButtonNC()
+        Me.GroupingColumnsButton = New RenlevoControls.ButtonNC()
+        Me.GroupingColumnsTextBox = New RenlevoControls.TextBoxWatermarkNC()
+        Me.FifteenthLabel = New RenlevoControls.LabelNC()
+        Me.NumberOfColumnsPanel = New RenlevoControls.PanelNC()
+        Me.GroupingColumnsPanel = New RenlevoControls.PanelNC()
+        Me.InputColumnsPanel = New RenlevoControls.PanelNC()
+        Me.SixteenthLabel = New RenlevoControls.LabelNC()
+        Me.SeventeenthLabel = New RenlevoControls.LabelNC()
+        Me.LabelColumnsTextBox = New RenlevoControls.TextBoxWatermarkNC()
+        Me.LabelColumnsButton = New RenlevoControls.ButtonNC()
+        Me.DataOrderTypeComboBox = New RenlevoControls.ComboBoxNC()
+        Me.EighteenthLabel = New RenlevoControls.LabelNC()
+        Me.LabelColumnsPanel = New RenlevoControls.PanelNC()
+        Me.LabelOrderTypeComboBox = New RenlevoControls.ComboBoxNC()
+        Me.NineteenthLabel = New RenlevoControls.LabelNC()
+        Me.RenameColumnsCheckBox = New RenlevoControls.CheckBoxNC()
+        Me.ResetButton = New RenlevoControls.ButtonNC()
+        Me.ExRowByRowPanel = New RenlevoControls.PanelNC()
+        Me.ExColByColPanel = New RenlevoControls.PanelNC()
+        Me.TwentiethLabel = New RenlevoControls.LabelNC()
+        Me.TwentyFirstLabel = New RenlevoControls.LabelNC()
+        Me.TwentySecondLabel = New RenlevoControls.LabelNC()
+        Me.TwentyThirdLabel = New RenlevoControls.LabelNC()
+        Me.ExByGroupPanel = New RenlevoControls.PanelNC()
+        Me.RemoveMissingValsCheckBox = New RenlevoControls.CheckBoxNC()
+        Me.WriteNotesCheckBox = New RenlevoControls.CheckBoxNC()
+        Me.HelpButton = New RenlevoControls.ButtonOrange()
+        Me.CloseButton2 = New RenlevoControls.ButtonNC()
         Me.PrimaryButton = New RenlevoControls.ButtonNC()
         Me.SecondaryButton = New RenlevoControls.ButtonNC()
         Me.BackPanel = New RenlevoControls.PanelFormBack()
@@ -795,6 +855,306 @@ Partial Class SpreadUnStackDataFrm
         Me.PanelExByGroup.ResumeLayout(False)
         Me.PanelExByGroup.PerformLayout()
         Me.ContentPanel.ResumeLayout(False)
+        '
+        'CloseButton
+        '
+        Me.CloseButton.Name = "CloseButton"
+        Me.Controls.Add(Me.CloseButton)
+        '
+        'ApplyButton
+        '
+        Me.ApplyButton.Name = "ApplyButton"
+        Me.Controls.Add(Me.ApplyButton)
+        '
+        'FormBackPanel
+        '
+        Me.FormBackPanel.Name = "FormBackPanel"
+        Me.Controls.Add(Me.FormBackPanel)
+        '
+        'MainPanel
+        '
+        Me.MainPanel.Name = "MainPanel"
+        Me.Controls.Add(Me.MainPanel)
+        '
+        'BlueBorderPanel
+        '
+        Me.BlueBorderPanel.Name = "BlueBorderPanel"
+        Me.Controls.Add(Me.BlueBorderPanel)
+        '
+        'TitlePanel
+        '
+        Me.TitlePanel.Name = "TitlePanel"
+        Me.Controls.Add(Me.TitlePanel)
+        '
+        'UnstackingOptionsPanel
+        '
+        Me.UnstackingOptionsPanel.Name = "UnstackingOptionsPanel"
+        Me.Controls.Add(Me.UnstackingOptionsPanel)
+        '
+        'ResultColumnsPanel
+        '
+        Me.ResultColumnsPanel.Name = "ResultColumnsPanel"
+        Me.Controls.Add(Me.ResultColumnsPanel)
+        '
+        'FirstResultVarButton
+        '
+        Me.FirstResultVarButton.Name = "FirstResultVarButton"
+        Me.Controls.Add(Me.FirstResultVarButton)
+        '
+        'FirstResultVarTextBox
+        '
+        Me.FirstResultVarTextBox.Name = "FirstResultVarTextBox"
+        Me.Controls.Add(Me.FirstResultVarTextBox)
+        '
+        'FirstHeadingUnderline
+        '
+        Me.FirstHeadingUnderline.Name = "FirstHeadingUnderline"
+        Me.Controls.Add(Me.FirstHeadingUnderline)
+        '
+        'FirstResultVarLabel
+        '
+        Me.FirstResultVarLabel.Name = "FirstResultVarLabel"
+        Me.Controls.Add(Me.FirstResultVarLabel)
+        '
+        'TypePanel
+        '
+        Me.TypePanel.Name = "TypePanel"
+        Me.Controls.Add(Me.TypePanel)
+        '
+        'UnstackByColumnRadio
+        '
+        Me.UnstackByColumnRadio.Name = "UnstackByColumnRadio"
+        Me.Controls.Add(Me.UnstackByColumnRadio)
+        '
+        'UnstackByRowRadio
+        '
+        Me.UnstackByRowRadio.Name = "UnstackByRowRadio"
+        Me.Controls.Add(Me.UnstackByRowRadio)
+        '
+        'ResultExLabel
+        '
+        Me.ResultExLabel.Name = "ResultExLabel"
+        Me.Controls.Add(Me.ResultExLabel)
+        '
+        'SixthLabel
+        '
+        Me.SixthLabel.Name = "SixthLabel"
+        Me.Controls.Add(Me.SixthLabel)
+        '
+        'FifthLabel
+        '
+        Me.FifthLabel.Name = "FifthLabel"
+        Me.Controls.Add(Me.FifthLabel)
+        '
+        'EighthLabel
+        '
+        Me.EighthLabel.Name = "EighthLabel"
+        Me.Controls.Add(Me.EighthLabel)
+        '
+        'SecondHeadingUnderline
+        '
+        Me.SecondHeadingUnderline.Name = "SecondHeadingUnderline"
+        Me.Controls.Add(Me.SecondHeadingUnderline)
+        '
+        'UnstackColumnsButton
+        '
+        Me.UnstackColumnsButton.Name = "UnstackColumnsButton"
+        Me.Controls.Add(Me.UnstackColumnsButton)
+        '
+        'UnstackColumnsTextBox
+        '
+        Me.UnstackColumnsTextBox.Name = "UnstackColumnsTextBox"
+        Me.Controls.Add(Me.UnstackColumnsTextBox)
+        '
+        'UnstackColumnsLabel
+        '
+        Me.UnstackColumnsLabel.Name = "UnstackColumnsLabel"
+        Me.Controls.Add(Me.UnstackColumnsLabel)
+        '
+        'ColumnCountLabel
+        '
+        Me.ColumnCountLabel.Name = "ColumnCountLabel"
+        Me.Controls.Add(Me.ColumnCountLabel)
+        '
+        'ResultColumnsSpinBox
+        '
+        Me.ResultColumnsSpinBox.Name = "ResultColumnsSpinBox"
+        Me.Controls.Add(Me.ResultColumnsSpinBox)
+        '
+        'ThirdHeadingUnderline
+        '
+        Me.ThirdHeadingUnderline.Name = "ThirdHeadingUnderline"
+        Me.Controls.Add(Me.ThirdHeadingUnderline)
+        '
+        'GroupingHintLabel
+        '
+        Me.GroupingHintLabel.Name = "GroupingHintLabel"
+        Me.Controls.Add(Me.GroupingHintLabel)
+        '
+        'ThirdLabel
+        '
+        Me.ThirdLabel.Name = "ThirdLabel"
+        Me.Controls.Add(Me.ThirdLabel)
+        '
+        'FourthLabel
+        '
+        Me.FourthLabel.Name = "FourthLabel"
+        Me.Controls.Add(Me.FourthLabel)
+        '
+        'TwelfthLabel
+        '
+        Me.TwelfthLabel.Name = "TwelfthLabel"
+        Me.Controls.Add(Me.TwelfthLabel)
+        '
+        'ThirteenthLabel
+        '
+        Me.ThirteenthLabel.Name = "ThirteenthLabel"
+        Me.Controls.Add(Me.ThirteenthLabel)
+        '
+        'UnstackByGroupRadio
+        '
+        Me.UnstackByGroupRadio.Name = "UnstackByGroupRadio"
+        Me.Controls.Add(Me.UnstackByGroupRadio)
+        '
+        'GroupingColumnsButton
+        '
+        Me.GroupingColumnsButton.Name = "GroupingColumnsButton"
+        Me.Controls.Add(Me.GroupingColumnsButton)
+        '
+        'GroupingColumnsTextBox
+        '
+        Me.GroupingColumnsTextBox.Name = "GroupingColumnsTextBox"
+        Me.Controls.Add(Me.GroupingColumnsTextBox)
+        '
+        'FifteenthLabel
+        '
+        Me.FifteenthLabel.Name = "FifteenthLabel"
+        Me.Controls.Add(Me.FifteenthLabel)
+        '
+        'NumberOfColumnsPanel
+        '
+        Me.NumberOfColumnsPanel.Name = "NumberOfColumnsPanel"
+        Me.Controls.Add(Me.NumberOfColumnsPanel)
+        '
+        'GroupingColumnsPanel
+        '
+        Me.GroupingColumnsPanel.Name = "GroupingColumnsPanel"
+        Me.Controls.Add(Me.GroupingColumnsPanel)
+        '
+        'InputColumnsPanel
+        '
+        Me.InputColumnsPanel.Name = "InputColumnsPanel"
+        Me.Controls.Add(Me.InputColumnsPanel)
+        '
+        'SixteenthLabel
+        '
+        Me.SixteenthLabel.Name = "SixteenthLabel"
+        Me.Controls.Add(Me.SixteenthLabel)
+        '
+        'SeventeenthLabel
+        '
+        Me.SeventeenthLabel.Name = "SeventeenthLabel"
+        Me.Controls.Add(Me.SeventeenthLabel)
+        '
+        'LabelColumnsTextBox
+        '
+        Me.LabelColumnsTextBox.Name = "LabelColumnsTextBox"
+        Me.Controls.Add(Me.LabelColumnsTextBox)
+        '
+        'LabelColumnsButton
+        '
+        Me.LabelColumnsButton.Name = "LabelColumnsButton"
+        Me.Controls.Add(Me.LabelColumnsButton)
+        '
+        'DataOrderTypeComboBox
+        '
+        Me.DataOrderTypeComboBox.Name = "DataOrderTypeComboBox"
+        Me.Controls.Add(Me.DataOrderTypeComboBox)
+        '
+        'EighteenthLabel
+        '
+        Me.EighteenthLabel.Name = "EighteenthLabel"
+        Me.Controls.Add(Me.EighteenthLabel)
+        '
+        'LabelColumnsPanel
+        '
+        Me.LabelColumnsPanel.Name = "LabelColumnsPanel"
+        Me.Controls.Add(Me.LabelColumnsPanel)
+        '
+        'LabelOrderTypeComboBox
+        '
+        Me.LabelOrderTypeComboBox.Name = "LabelOrderTypeComboBox"
+        Me.Controls.Add(Me.LabelOrderTypeComboBox)
+        '
+        'NineteenthLabel
+        '
+        Me.NineteenthLabel.Name = "NineteenthLabel"
+        Me.Controls.Add(Me.NineteenthLabel)
+        '
+        'RenameColumnsCheckBox
+        '
+        Me.RenameColumnsCheckBox.Name = "RenameColumnsCheckBox"
+        Me.Controls.Add(Me.RenameColumnsCheckBox)
+        '
+        'ResetButton
+        '
+        Me.ResetButton.Name = "ResetButton"
+        Me.Controls.Add(Me.ResetButton)
+        '
+        'ExRowByRowPanel
+        '
+        Me.ExRowByRowPanel.Name = "ExRowByRowPanel"
+        Me.Controls.Add(Me.ExRowByRowPanel)
+        '
+        'ExColByColPanel
+        '
+        Me.ExColByColPanel.Name = "ExColByColPanel"
+        Me.Controls.Add(Me.ExColByColPanel)
+        '
+        'TwentiethLabel
+        '
+        Me.TwentiethLabel.Name = "TwentiethLabel"
+        Me.Controls.Add(Me.TwentiethLabel)
+        '
+        'TwentyFirstLabel
+        '
+        Me.TwentyFirstLabel.Name = "TwentyFirstLabel"
+        Me.Controls.Add(Me.TwentyFirstLabel)
+        '
+        'TwentySecondLabel
+        '
+        Me.TwentySecondLabel.Name = "TwentySecondLabel"
+        Me.Controls.Add(Me.TwentySecondLabel)
+        '
+        'TwentyThirdLabel
+        '
+        Me.TwentyThirdLabel.Name = "TwentyThirdLabel"
+        Me.Controls.Add(Me.TwentyThirdLabel)
+        '
+        'ExByGroupPanel
+        '
+        Me.ExByGroupPanel.Name = "ExByGroupPanel"
+        Me.Controls.Add(Me.ExByGroupPanel)
+        '
+        'RemoveMissingValsCheckBox
+        '
+        Me.RemoveMissingValsCheckBox.Name = "RemoveMissingValsCheckBox"
+        Me.Controls.Add(Me.RemoveMissingValsCheckBox)
+        '
+        'WriteNotesCheckBox
+        '
+        Me.WriteNotesCheckBox.Name = "WriteNotesCheckBox"
+        Me.Controls.Add(Me.WriteNotesCheckBox)
+        '
+        'HelpButton
+        '
+        Me.HelpButton.Name = "HelpButton"
+        Me.Controls.Add(Me.HelpButton)
+        '
+        'CloseButton2
+        '
+        Me.CloseButton2.Name = "CloseButton2"
+        Me.Controls.Add(Me.CloseButton2)
         Me.ResumeLayout(False)
 
     End Sub

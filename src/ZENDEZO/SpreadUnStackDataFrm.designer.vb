@@ -83,5 +83,47 @@ Partial Public NotInheritable Class SpreadUnStackDataFrm
             MyBase.Dispose(disposing)
         End Try
     End Sub
+
+    Friend WithEvents PrimaryButton As RenlevoControls.ButtonNC
+    Friend WithEvents SecondaryButton As RenlevoControls.ButtonNC
+    Friend WithEvents BackPanel As RenlevoControls.PanelFormBack
+    Friend WithEvents BlueBorderPanel2 As RenlevoControls.PanelBlueBorder
+    Friend WithEvents TopLabelPanel As RenlevoControls.PanelLabelTop
+    Friend WithEvents FooterPanel As RenlevoControls.PanelNC
+    Friend WithEvents SearchTextBox As RenlevoControls.TextBoxWatermarkNC
+    Friend WithEvents TitleUnderline As RenlevoControls.HeadingUnderline
+    Friend WithEvents TitleLabel As RenlevoControls.LabelNC
+    Friend WithEvents SidePanel As RenlevoControls.PanelNC
+    Friend WithEvents TimestampLabel As RenlevoControls.LabelNC
+    Friend WithEvents EmailTextBox As RenlevoControls.TextBoxWatermarkNC
+    Friend WithEvents ToolbarPanel As RenlevoControls.PanelNC
+    Friend WithEvents WarningLabel As RenlevoControls.LabelNC
+    Friend WithEvents NameTextBox As RenlevoControls.TextBoxWatermarkNC
+    Friend WithEvents ApplyButton2 As RenlevoControls.ButtonNC
+    Friend WithEvents MainPanel2 As RenlevoControls.PanelNC
+    Friend WithEvents ErrorLabel As RenlevoControls.LabelNC
+    Friend WithEvents QuantitySpinBox As RenlevoControls.SpinBoxNC
+    Friend WithEvents SummaryLabel As RenlevoControls.LabelNC
+    Friend WithEvents FilterPanel As RenlevoControls.PanelNC
+    Friend WithEvents HintLabel As RenlevoControls.LabelNC
+    Friend WithEvents FilterTextBox As RenlevoControls.TextBoxWatermarkNC
+    Friend WithEvents ResetButton2 As RenlevoControls.ButtonNC
+    Friend WithEvents SubtitleUnderline As RenlevoControls.HeadingUnderline
+    Friend WithEvents HeaderPanel As RenlevoControls.PanelNC
+    Friend WithEvents ThirdRadioButton As RenlevoControls.RadioButtonNC
+    Friend WithEvents FirstRadioButton As RenlevoControls.RadioButtonNC
+    Friend WithEvents SecondRadioButton As RenlevoControls.RadioButtonNC
+    Friend WithEvents HeaderUnderline As RenlevoControls.HeadingUnderline
+    Friend WithEvents ValueLabel As RenlevoControls.LabelNC
+    Friend WithEvents CountLabel As RenlevoControls.LabelNC
+    Friend WithEvents DescriptionLabel As RenlevoControls.LabelNC
+    Friend WithEvents StatusLabel As RenlevoControls.LabelNC
+    Friend WithEvents LegendLabel As RenlevoControls.LabelNC
+    Friend WithEvents NoteLabel As RenlevoControls.LabelNC
+    Friend WithEvents TotalLabel As RenlevoControls.LabelNC
+    Friend WithEvents DateLabel As RenlevoControls.LabelNC
+    Friend WithEvents PathLabel As RenlevoControls.LabelNC
+    Friend WithEvents ContentPanel As RenlevoControls.PanelNC
+    Friend WithEvents CloseButton2 As RenlevoControls.ButtonNC
 End Class
 End Namespace
