@@ -7,20 +7,16 @@ Partial NotInheritable Class TransformEditFrm
     Friend WithEvents _okButton As RenlevoControls.ButtonNC
     Friend WithEvents _blueBorderPanel As RenlevoControls.PanelBlueBorder
     Friend WithEvents _secondaryPanel As RenlevoControls.PanelNC
-    Friend WithEvents _formBackPanel As RenlevoControls.PanelFormBack
     Friend WithEvents _functionCategoryBox As RenlevoControls.ComboBoxNC
     Friend WithEvents _functionCategoryLabel As RenlevoControls.LabelNC
     Friend WithEvents _insertFunctionButton As RenlevoControls.ButtonNC
     Friend WithEvents _sortedCheckBox As RenlevoControls.CheckBoxNC
     Friend WithEvents _formulaLabel As RenlevoControls.LabelNC
     Friend WithEvents _formulaTextBox As System.Windows.Forms.RichTextBox
-    Friend WithEvents _variablesListBox As RenlevoControls.ListBoxNC
-    Friend WithEvents _functionsListBox As RenlevoControls.ListBoxNC
     Friend WithEvents _insertVariableButton As RenlevoControls.ButtonNC
     Friend WithEvents _variablesLabel As RenlevoControls.LabelNC
     Friend WithEvents _clearButton As RenlevoControls.ButtonNC
     Friend WithEvents _formulaBorderPanel As RenlevoControls.PanelBlueBorder
-    Friend WithEvents _resetButton As RenlevoControls.ButtonNC
     Friend WithEvents _helpPanel As RenlevoControls.PanelNC
     Friend WithEvents _helpButton As RenlevoControls.ButtonOrange
     Friend WithEvents _functionNotesPanel As RenlevoControls.PanelBlueBorder
@@ -29,7 +25,6 @@ Partial NotInheritable Class TransformEditFrm
     Friend WithEvents _formulasCurvedPanel As RenlevoControls.PanelCurvedNC
     Friend WithEvents _functionsCurvedPanel As RenlevoControls.PanelCurvedNC
     Friend WithEvents _buttonsPanel As RenlevoControls.PanelNC
-    Friend WithEvents _titleLabel As RenlevoControls.LabelNC
     Friend WithEvents _notesLabel As RenlevoControls.LabelNC
     Friend WithEvents _ifThenTransButton As RenlevoControls.ButtonNC
     Friend WithEvents _renameResultVarButton As RenlevoControls.ButtonNC

@@ -14,24 +14,24 @@ Partial Public Class TransformEditFrm
             ' The sender's menu item is matched by its Name. Any exception from the box or the
             ' clipboard is swallowed, and the command simply ends.
             Select Case CType(sender, ToolStripMenuItem).Name
-                Case GetUndoMenuItem().Name
-                    If GetDescriptionBox().CanUndo Then GetDescriptionBox().Undo()
-                Case GetRedoMenuItem().Name
-                    If GetDescriptionBox().CanRedo Then GetDescriptionBox().Redo()
-                Case GetCutMenuItem().Name
-                    If GetDescriptionBox().SelectedText <> "" Then GetDescriptionBox().Cut()
-                Case GetCopyMenuItem().Name
-                    If GetDescriptionBox().SelectedText <> "" Then GetDescriptionBox().Copy()
-                Case GetPasteMenuItem().Name
+                Case UndoMenuItem.Name
+                    If DescriptionBox.CanUndo Then DescriptionBox.Undo()
+                Case RedoMenuItem.Name
+                    If DescriptionBox.CanRedo Then DescriptionBox.Redo()
+                Case CutMenuItem.Name
+                    If DescriptionBox.SelectedText <> "" Then DescriptionBox.Cut()
+                Case CopyMenuItem.Name
+                    If DescriptionBox.SelectedText <> "" Then DescriptionBox.Copy()
+                Case PasteMenuItem.Name
                     ' Pasting is limited to plain text, so formatted clipboard content is not
                     ' pasted with its formatting.
                     Dim format As DataFormats.Format = DataFormats.GetFormat(DataFormats.Text)
-                    If GetDescriptionBox().CanPaste(format) Then GetDescriptionBox().Paste(format)
-                Case GetDeleteMenuItem().Name
+                    If DescriptionBox.CanPaste(format) Then DescriptionBox.Paste(format)
+                Case DeleteMenuItem.Name
                     ' Delete clears the selection without touching the clipboard, unlike Cut.
-                    If GetDescriptionBox().SelectedText <> "" Then GetDescriptionBox().SelectedText = ""
-                Case GetSelectAllMenuItem().Name
-                    GetDescriptionBox().SelectAll()
+                    If DescriptionBox.SelectedText <> "" Then DescriptionBox.SelectedText = ""
+                Case SelectAllMenuItem.Name
+                    DescriptionBox.SelectAll()
             End Select
         Catch ex As Exception
         End Try
@@ -228,59 +228,59 @@ Private Sub RefreshControls()
 
     ' The helpers take base control types, so each control is fetched, changed, and cast back when
     ' it is stored.
-    Dim cntrlPt As Control = GetNameTextBox()
+    Dim cntrlPt As Control = NameTextBox
     ChartHelpers.SetTextBoxMode(cntrlPt, ChartHelpers.TextBoxMode.[ReadOnly])
-    SetNameTextBox(CType(cntrlPt, TextBoxNC))
+    NameTextBox = CType(cntrlPt, TextBoxNC)
 
-    GetDescriptionBox().Text = _selectedVariable.Transform
+    DescriptionBox.Text = _selectedVariable.Transform
     If _suppressEvents Then
-        GetVisibleCheckBox().Checked = True
+        VisibleCheckBox.Checked = True
     Else
-        GetVisibleCheckBox().Checked = False
+        VisibleCheckBox.Checked = False
     End If
 
     If HasChanges Then
-        GetOptionsPanel().Visible = False
-        GetRightPanel().Visible = False
+        OptionsPanel.Visible = False
+        RightPanel.Visible = False
         ' The list grows by the height of the hidden left panel plus 2 before that panel is
         ' hidden. The form then shrinks by the heights of the two panels it hides.
-        GetTargetList().Height += GetLeftPanel().Height + 2
-        GetLeftPanel().Visible = False
-        Me.Height = Me.Height - GetOptionsPanel().Height
-        Me.Height = Me.Height - GetRightPanel().Height
+        TargetList.Height += LeftPanel.Height + 2
+        LeftPanel.Visible = False
+        Me.Height = Me.Height - OptionsPanel.Height
+        Me.Height = Me.Height - RightPanel.Height
     Else
         ShowNameInTextBox()
     End If
 
-    GetSourceList().Items.Clear()
+    SourceList.Items.Clear()
     ProcDataHelpers.BuildValueLabels(_variableNames, _functionNames, False, AppEnums.SettingKey.Zero)
-    GetEnableCheckBox().Checked = GlobalSettings.UseThousandSeparator
+    EnableCheckBox.Checked = GlobalSettings.UseThousandSeparator
     Dim lst As ListBox
     ' This setting chooses whether the source list shows function names or variable names.
     If GlobalSettings.UseThousandSeparator Then
-        lst = GetSourceList()
+        lst = SourceList
         ChartHelpers.AddItemsToListBox(lst, _functionNames, 1, GlobalSettings.FirstRowIndex)
-        SetSourceList(CType(lst, ListBoxNC))
+        SourceList = CType(lst, ListBoxNC)
     Else
-        lst = GetSourceList()
+        lst = SourceList
         ChartHelpers.AddItemsToListBox(lst, _variableNames, 1, GlobalSettings.FirstRowIndex)
-        SetSourceList(CType(lst, ListBoxNC))
+        SourceList = CType(lst, ListBoxNC)
     End If
 
-    GetTransformComboBox().Items.Clear()
-    Dim cmb As ComboBox = GetTransformComboBox()
+    TransformComboBox.Items.Clear()
+    Dim cmb As ComboBox = TransformComboBox
     ChartHelpers.FillComboFromResource(cmb, 1567)
-    SetTransformComboBox(CType(cmb, ComboBoxNC))
-    GetTransformComboBox().SelectedIndex = 0
+    TransformComboBox = CType(cmb, ComboBoxNC)
+    TransformComboBox.SelectedIndex = 0
 
-    GetSourceList().SelectedIndex = 0
+    SourceList.SelectedIndex = 0
 
 End Sub
 
 Private Sub ShowNameInTextBox()
 
 
-    GetNameTextBox().Text = ChartHelpers.TruncateToDefaultLength(_selectedVariable.Name, 20)
+    NameTextBox.Text = ChartHelpers.TruncateToDefaultLength(_selectedVariable.Name, 20)
 End Sub
 
 Private Function EvaluateTransform(ByRef NameVar As String, ByRef TypeVar As String) As String
@@ -313,7 +313,7 @@ Private Sub BuildOutputText()
     Dim Doc As StyleMapper.DocumentState
     Dim NS, N As String
 
-    N = CStr(GetTargetList().SelectedItem)
+    N = CStr(TargetList.SelectedItem)
 
     ' Text is cut only when the bracket comes after the first character. An item that starts with
     ' a bracket is passed on whole.
@@ -375,11 +375,11 @@ Private Sub BuildOutputText()
         Doc.Text = Doc.Text & StringTable.ReadString(478761) & NIFThenArgs
     End If
 
-    Dim previewBox As RichTextBox = GetPreviewBox()
+    Dim previewBox As RichTextBox = previewBox
     StyleMapper.RenderDocument(previewBox, Doc)
-    SetPreviewBox(previewBox)
+    previewBox = previewBox
 
-    GetPreviewBox().Refresh()
+    previewBox.Refresh()
 
 End Sub
 
@@ -387,7 +387,7 @@ Private Sub ApplyTextCommand(ByVal command As Integer, Optional ByVal selectInse
     Dim selLength As Integer
     Dim newStart, start, lastPos, vectorOpenPos, vectorClosePos, openPos, closePos, firstPos As Integer
 
-    With GetDescriptionBox()
+    With DescriptionBox
         start = .SelectionStart
         ' Shrinking the selection by one keeps a trailing character from entry 50523 out of the
         ' replaced text, so it survives the insert.

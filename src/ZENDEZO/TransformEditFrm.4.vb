@@ -12,19 +12,19 @@ Partial Public NotInheritable Class TransformEditFrm
 		Dim NewInfo As Reporting.AppEnums.VarInfoType
 
 		'Store the current transformation.
-		NewInfo.Transform = Replace(Trim(GetDescriptionBox().Text), vbCrLf, "")
+		NewInfo.Transform = Replace(Trim(DescriptionBox.Text), vbCrLf, "")
         ' CrLf pairs go first so they leave no stray carriage return; a lone CR is still kept.
         NewInfo.Transform = Replace(NewInfo.Transform, vbLf, "")
 
         'Generate the undo/redo object and use it.
         Dim ChangedFlag As Boolean = False
 		If NewInfo.Transform <> _selectedVariable.Transform Then ChangedFlag = True
-		If CType(GetVisibleCheckBox(), CheckBox).Checked <> _suppressEvents Then ChangedFlag = True
+		If CType(VisibleCheckBox, CheckBox).Checked <> _suppressEvents Then ChangedFlag = True
 
 		' The marker is added after the change check, so that check sees unprefixed text; an empty
 		' formula stays empty when checked.
 		If NewInfo.Transform <> "" Then
-			If CType(GetVisibleCheckBox(), CheckBox).Checked Then
+			If CType(VisibleCheckBox, CheckBox).Checked Then
 				NewInfo.Transform = "Z " & NewInfo.Transform
 			End If
 		End If
