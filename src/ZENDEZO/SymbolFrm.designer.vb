@@ -7,6 +7,91 @@ Partial Public NotInheritable Class SymbolFrm
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
+        Me.OkBtn = New RenlevoControls.ButtonNC()
+        Me.CancelBtn = New RenlevoControls.ButtonNC()
+        Me.ToolTipNC1 = New RenlevoControls.ToolTipNC()
+        Me.Btn_Save = New RenlevoControls.ButtonNC()
+        Me.PanelNC2 = New RenlevoControls.PanelNC()
+        Me.Spin_Size0 = New RenlevoControls.SpinBoxNC()
+        Me.Spin_BorderWidth0 = New RenlevoControls.SpinBoxNC()
+        Me.Btn_BorderColor0 = New RenlevoControls.SplitButton()
+        Me.Btn_Shape0 = New RenlevoControls.SplitButton()
+        Me.Btn_SymFill0 = New RenlevoControls.SplitButton()
+        Me.PanelNC4 = New RenlevoControls.PanelNC()
+        Me.LabelNC5 = New RenlevoControls.LabelNC()
+        Me.PicBox_Current = New RenlevoControls.PictureBoxNC()
+        Me.PicBox_New = New RenlevoControls.PictureBoxNC()
+        Me.Btn_PresetSymbols = New RenlevoControls.DropDownButton()
+        Me.PanelNC1 = New RenlevoControls.PanelNC()
+        Me.Spin_FillTransparency = New RenlevoControls.SpinBoxNC()
+        Me.Spin_BorderColorTransparency = New RenlevoControls.SpinBoxNC()
+        Me.Panel_Symbol = New RenlevoControls.PanelHeadingUnderlineTop()
+        Me.Panel_Border = New RenlevoControls.PanelHeadingUnderlineTop()
+        Me.Panel_QuickSymbols = New RenlevoControls.PanelNC()
+        Me.LabelNC11 = New RenlevoControls.LabelNC()
+        Me.Panel_SelectProperties = New RenlevoControls.PanelNC()
+        Me.Check_BorderColor = New RenlevoControls.CheckBoxNC()
+        Me.Check_BorderWidth = New RenlevoControls.CheckBoxNC()
+        Me.Check_SymbolSize = New RenlevoControls.CheckBoxNC()
+        Me.Check_SymbolTransparency = New RenlevoControls.CheckBoxNC()
+        Me.Check_SymbolFill = New RenlevoControls.CheckBoxNC()
+        Me.LabelNC12 = New RenlevoControls.LabelNC()
+        Me.Check_SymbolShape = New RenlevoControls.CheckBoxNC()
+        Me.Check_BorderTransparency = New RenlevoControls.CheckBoxNC()
+        Me.Btn_ResetChangeAll = New RenlevoControls.ButtonNC()
+        Me.Label_NoFillAvailable = New RenlevoControls.LabelNC()
+        Me.Panel_FillChangeAll = New RenlevoControls.PanelNC()
+        Me.Radio_Groups = New RenlevoControls.RadioButtonNC()
+        Me.Radio_Defaults = New RenlevoControls.RadioButtonNC()
+        Me.Radio_SingleCustom = New RenlevoControls.RadioButtonNC()
+        Me.Panel_SymbolSize = New RenlevoControls.PanelNC()
+        Me.Panel_SymbolFill = New RenlevoControls.PanelNC()
+        Me.Panel_SymbolShape = New RenlevoControls.PanelNC()
+        Me.Panel_SymbolTransparency = New RenlevoControls.PanelNC()
+        Me.Panel_BorderTransparency = New RenlevoControls.PanelNC()
+        Me.Panel_BorderColor = New RenlevoControls.PanelNC()
+        Me.Panel_BorderWidth = New RenlevoControls.PanelNC()
+        Me.okButton = New RenlevoControls.ButtonNC()
+        Me.cancelButton = New RenlevoControls.ButtonNC()
+        Me.toolTip = New RenlevoControls.ToolTipNC()
+        Me.saveButton = New RenlevoControls.ButtonNC()
+        Me.formBackPanel = New RenlevoControls.PanelFormBack()
+        Me.sizeSpinBox = New RenlevoControls.SpinBoxNC()
+        Me.borderWidthSpinBox = New RenlevoControls.SpinBoxNC()
+        Me.borderColorSplitButton = New RenlevoControls.SplitButton()
+        Me.shapeSplitButton = New RenlevoControls.SplitButton()
+        Me.symbolFillSplitButton = New RenlevoControls.SplitButton()
+        Me.currentPictureBox = New RenlevoControls.PictureBoxNC()
+        Me.newPictureBox = New RenlevoControls.PictureBoxNC()
+        Me.blueBorderPanel1 = New RenlevoControls.PanelBlueBorder()
+        Me.presetSymbolsDropDownButton = New RenlevoControls.DropDownButton()
+        Me.fillTransparencySpinBox = New RenlevoControls.SpinBoxNC()
+        Me.label142 = New RenlevoControls.LabelNC()
+        Me.borderColorTransparencySpinBox = New RenlevoControls.SpinBoxNC()
+        Me.symbolHeadingPanel = New RenlevoControls.PanelHeadingUnderlineTop()
+        Me.borderHeadingPanel = New RenlevoControls.PanelHeadingUnderlineTop()
+        Me.blueBorderPanel2 = New RenlevoControls.PanelBlueBorder()
+        Me.blueBorderPanel3 = New RenlevoControls.PanelBlueBorder()
+        Me.quickSymbolsPanel = New RenlevoControls.PanelNC()
+        Me.selectPropertiesPanel = New RenlevoControls.PanelNC()
+        Me.borderColorCheckBox = New RenlevoControls.CheckBoxNC()
+        Me.borderWidthCheckBox = New RenlevoControls.CheckBoxNC()
+        Me.symbolSizeCheckBox = New RenlevoControls.CheckBoxNC()
+        Me.symbolTransparencyCheckBox = New RenlevoControls.CheckBoxNC()
+        Me.symbolFillCheckBox = New RenlevoControls.CheckBoxNC()
+        Me.symbolShapeCheckBox = New RenlevoControls.CheckBoxNC()
+        Me.borderTransparencyCheckBox = New RenlevoControls.CheckBoxNC()
+        Me.resetChangeAllButton = New RenlevoControls.ButtonNC()
+        Me.noFillAvailableLabel = New RenlevoControls.LabelNC()
+        Me.fillChangeAllPanel = New RenlevoControls.PanelNC()
+        Me.groupsRadioButton = New RenlevoControls.RadioButtonNC()
+        Me.defaultsRadioButton = New RenlevoControls.RadioButtonNC()
+        Me.singleCustomRadioButton = New RenlevoControls.RadioButtonNC()
+        Me.symbolSizePanel = New RenlevoControls.PanelNC()
+        Me.symbolFillPanel = New RenlevoControls.PanelNC()
+        Me.symbolShapePanel = New RenlevoControls.PanelNC()
+        Me.symbolTransparencyPanel = New RenlevoControls.PanelNC()
+        Me.borderTransparencyPanel = New RenlevoControls.PanelNC()
         Me.ToolTip1 = New RenlevoControls.ToolTipNC()
         Me.DropDownButton1 = New RenlevoControls.DropDownButton()
         Me.Button3 = New RenlevoControls.ButtonNC()
@@ -105,7 +190,7 @@ Partial Public NotInheritable Class SymbolFrm
         Me.DropDownButton1.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.DropDownButton1.Image = Global.Reporting.ImageResources.Quick_Symbols
         Me.DropDownButton1.Location = New System.Drawing.Point(105, 7)
-        Me.DropDownButton1.Name = "dropDownButton1"
+        Me.DropDownButton1.Name = "DropDownButton1"
         Me.DropDownButton1.popupHelper = Nothing
         Me.DropDownButton1.Size = New System.Drawing.Size(56, 36)
         Me.DropDownButton1.TabIndex = 1
@@ -168,7 +253,7 @@ Partial Public NotInheritable Class SymbolFrm
         Me.PanelHeadingUnderlineTop2.Dock = System.Windows.Forms.DockStyle.Top
         Me.PanelHeadingUnderlineTop2.LabelText = "Configuration Settings"
         Me.PanelHeadingUnderlineTop2.Location = New System.Drawing.Point(10, 514)
-        Me.PanelHeadingUnderlineTop2.Name = "panelHeadingUnderlineTop2"
+        Me.PanelHeadingUnderlineTop2.Name = "PanelHeadingUnderlineTop2"
         Me.PanelHeadingUnderlineTop2.Padding = New System.Windows.Forms.Padding(0, 0, 0, 40)
         Me.PanelHeadingUnderlineTop2.Size = New System.Drawing.Size(462, 154)
         Me.PanelHeadingUnderlineTop2.TabIndex = 3
@@ -241,7 +326,7 @@ Partial Public NotInheritable Class SymbolFrm
         Me.SplitButton1.LabelTextString = "Latin Alphabet"
         Me.SplitButton1.Location = New System.Drawing.Point(104, 10)
         Me.SplitButton1.Margin = New System.Windows.Forms.Padding(3, 3, 3, 0)
-        Me.SplitButton1.Name = "splitButton1"
+        Me.SplitButton1.Name = "SplitButton1"
         Me.SplitButton1.popupHelper = Nothing
         Me.SplitButton1.SeparatorColor = System.Drawing.Color.FromArgb(CType(CType(227, Byte), Integer), CType(CType(236, Byte), Integer), CType(CType(251, Byte), Integer))
         Me.SplitButton1.Size = New System.Drawing.Size(56, 36)
@@ -795,8 +880,461 @@ Partial Public NotInheritable Class SymbolFrm
         Me.PanelBlueBorder3.ResumeLayout(False)
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.Panel1.ResumeLayout(False)
+        '
+        'OkBtn
+        '
+        Me.OkBtn.Name = "OkBtn"
+        Me.Controls.Add(Me.OkBtn)
+        '
+        'CancelBtn
+        '
+        Me.CancelBtn.Name = "CancelBtn"
+        Me.Controls.Add(Me.CancelBtn)
+        '
+        'Btn_Save
+        '
+        Me.Btn_Save.Name = "Btn_Save"
+        Me.Controls.Add(Me.Btn_Save)
+        '
+        'PanelNC2
+        '
+        Me.PanelNC2.Name = "PanelNC2"
+        Me.Controls.Add(Me.PanelNC2)
+        '
+        'Spin_Size0
+        '
+        Me.Spin_Size0.Name = "Spin_Size0"
+        Me.Controls.Add(Me.Spin_Size0)
+        '
+        'Spin_BorderWidth0
+        '
+        Me.Spin_BorderWidth0.Name = "Spin_BorderWidth0"
+        Me.Controls.Add(Me.Spin_BorderWidth0)
+        '
+        'Btn_BorderColor0
+        '
+        Me.Btn_BorderColor0.Name = "Btn_BorderColor0"
+        Me.Controls.Add(Me.Btn_BorderColor0)
+        '
+        'Btn_Shape0
+        '
+        Me.Btn_Shape0.Name = "Btn_Shape0"
+        Me.Controls.Add(Me.Btn_Shape0)
+        '
+        'Btn_SymFill0
+        '
+        Me.Btn_SymFill0.Name = "Btn_SymFill0"
+        Me.Controls.Add(Me.Btn_SymFill0)
+        '
+        'PanelNC4
+        '
+        Me.PanelNC4.Name = "PanelNC4"
+        Me.Controls.Add(Me.PanelNC4)
+        '
+        'LabelNC5
+        '
+        Me.LabelNC5.Name = "LabelNC5"
+        Me.Controls.Add(Me.LabelNC5)
+        '
+        'PicBox_Current
+        '
+        Me.PicBox_Current.Name = "PicBox_Current"
+        Me.Controls.Add(Me.PicBox_Current)
+        '
+        'PicBox_New
+        '
+        Me.PicBox_New.Name = "PicBox_New"
+        Me.Controls.Add(Me.PicBox_New)
+        '
+        'Btn_PresetSymbols
+        '
+        Me.Btn_PresetSymbols.Name = "Btn_PresetSymbols"
+        Me.Controls.Add(Me.Btn_PresetSymbols)
+        '
+        'PanelNC1
+        '
+        Me.PanelNC1.Name = "PanelNC1"
+        Me.Controls.Add(Me.PanelNC1)
+        '
+        'Spin_FillTransparency
+        '
+        Me.Spin_FillTransparency.Name = "Spin_FillTransparency"
+        Me.Controls.Add(Me.Spin_FillTransparency)
+        '
+        'Spin_BorderColorTransparency
+        '
+        Me.Spin_BorderColorTransparency.Name = "Spin_BorderColorTransparency"
+        Me.Controls.Add(Me.Spin_BorderColorTransparency)
+        '
+        'Panel_Symbol
+        '
+        Me.Panel_Symbol.Name = "Panel_Symbol"
+        Me.Controls.Add(Me.Panel_Symbol)
+        '
+        'Panel_Border
+        '
+        Me.Panel_Border.Name = "Panel_Border"
+        Me.Controls.Add(Me.Panel_Border)
+        '
+        'Panel_QuickSymbols
+        '
+        Me.Panel_QuickSymbols.Name = "Panel_QuickSymbols"
+        Me.Controls.Add(Me.Panel_QuickSymbols)
+        '
+        'LabelNC11
+        '
+        Me.LabelNC11.Name = "LabelNC11"
+        Me.Controls.Add(Me.LabelNC11)
+        '
+        'Panel_SelectProperties
+        '
+        Me.Panel_SelectProperties.Name = "Panel_SelectProperties"
+        Me.Controls.Add(Me.Panel_SelectProperties)
+        '
+        'Check_BorderColor
+        '
+        Me.Check_BorderColor.Name = "Check_BorderColor"
+        Me.Controls.Add(Me.Check_BorderColor)
+        '
+        'Check_BorderWidth
+        '
+        Me.Check_BorderWidth.Name = "Check_BorderWidth"
+        Me.Controls.Add(Me.Check_BorderWidth)
+        '
+        'Check_SymbolSize
+        '
+        Me.Check_SymbolSize.Name = "Check_SymbolSize"
+        Me.Controls.Add(Me.Check_SymbolSize)
+        '
+        'Check_SymbolTransparency
+        '
+        Me.Check_SymbolTransparency.Name = "Check_SymbolTransparency"
+        Me.Controls.Add(Me.Check_SymbolTransparency)
+        '
+        'Check_SymbolFill
+        '
+        Me.Check_SymbolFill.Name = "Check_SymbolFill"
+        Me.Controls.Add(Me.Check_SymbolFill)
+        '
+        'LabelNC12
+        '
+        Me.LabelNC12.Name = "LabelNC12"
+        Me.Controls.Add(Me.LabelNC12)
+        '
+        'Check_SymbolShape
+        '
+        Me.Check_SymbolShape.Name = "Check_SymbolShape"
+        Me.Controls.Add(Me.Check_SymbolShape)
+        '
+        'Check_BorderTransparency
+        '
+        Me.Check_BorderTransparency.Name = "Check_BorderTransparency"
+        Me.Controls.Add(Me.Check_BorderTransparency)
+        '
+        'Btn_ResetChangeAll
+        '
+        Me.Btn_ResetChangeAll.Name = "Btn_ResetChangeAll"
+        Me.Controls.Add(Me.Btn_ResetChangeAll)
+        '
+        'Label_NoFillAvailable
+        '
+        Me.Label_NoFillAvailable.Name = "Label_NoFillAvailable"
+        Me.Controls.Add(Me.Label_NoFillAvailable)
+        '
+        'Panel_FillChangeAll
+        '
+        Me.Panel_FillChangeAll.Name = "Panel_FillChangeAll"
+        Me.Controls.Add(Me.Panel_FillChangeAll)
+        '
+        'Radio_Groups
+        '
+        Me.Radio_Groups.Name = "Radio_Groups"
+        Me.Controls.Add(Me.Radio_Groups)
+        '
+        'Radio_Defaults
+        '
+        Me.Radio_Defaults.Name = "Radio_Defaults"
+        Me.Controls.Add(Me.Radio_Defaults)
+        '
+        'Radio_SingleCustom
+        '
+        Me.Radio_SingleCustom.Name = "Radio_SingleCustom"
+        Me.Controls.Add(Me.Radio_SingleCustom)
+        '
+        'Panel_SymbolSize
+        '
+        Me.Panel_SymbolSize.Name = "Panel_SymbolSize"
+        Me.Controls.Add(Me.Panel_SymbolSize)
+        '
+        'Panel_SymbolFill
+        '
+        Me.Panel_SymbolFill.Name = "Panel_SymbolFill"
+        Me.Controls.Add(Me.Panel_SymbolFill)
+        '
+        'Panel_SymbolShape
+        '
+        Me.Panel_SymbolShape.Name = "Panel_SymbolShape"
+        Me.Controls.Add(Me.Panel_SymbolShape)
+        '
+        'Panel_SymbolTransparency
+        '
+        Me.Panel_SymbolTransparency.Name = "Panel_SymbolTransparency"
+        Me.Controls.Add(Me.Panel_SymbolTransparency)
+        '
+        'Panel_BorderTransparency
+        '
+        Me.Panel_BorderTransparency.Name = "Panel_BorderTransparency"
+        Me.Controls.Add(Me.Panel_BorderTransparency)
+        '
+        'Panel_BorderColor
+        '
+        Me.Panel_BorderColor.Name = "Panel_BorderColor"
+        Me.Controls.Add(Me.Panel_BorderColor)
+        '
+        'Panel_BorderWidth
+        '
+        Me.Panel_BorderWidth.Name = "Panel_BorderWidth"
+        Me.Controls.Add(Me.Panel_BorderWidth)
+        '
+        'okButton
+        '
+        Me.okButton.Name = "okButton"
+        Me.Controls.Add(Me.okButton)
+        '
+        'cancelButton
+        '
+        Me.cancelButton.Name = "cancelButton"
+        Me.Controls.Add(Me.cancelButton)
+        '
+        'saveButton
+        '
+        Me.saveButton.Name = "saveButton"
+        Me.Controls.Add(Me.saveButton)
+        '
+        'formBackPanel
+        '
+        Me.formBackPanel.Name = "formBackPanel"
+        Me.Controls.Add(Me.formBackPanel)
+        '
+        'sizeSpinBox
+        '
+        Me.sizeSpinBox.Name = "sizeSpinBox"
+        Me.Controls.Add(Me.sizeSpinBox)
+        '
+        'borderWidthSpinBox
+        '
+        Me.borderWidthSpinBox.Name = "borderWidthSpinBox"
+        Me.Controls.Add(Me.borderWidthSpinBox)
+        '
+        'borderColorSplitButton
+        '
+        Me.borderColorSplitButton.Name = "borderColorSplitButton"
+        Me.Controls.Add(Me.borderColorSplitButton)
+        '
+        'shapeSplitButton
+        '
+        Me.shapeSplitButton.Name = "shapeSplitButton"
+        Me.Controls.Add(Me.shapeSplitButton)
+        '
+        'symbolFillSplitButton
+        '
+        Me.symbolFillSplitButton.Name = "symbolFillSplitButton"
+        Me.Controls.Add(Me.symbolFillSplitButton)
+        '
+        'currentPictureBox
+        '
+        Me.currentPictureBox.Name = "currentPictureBox"
+        Me.Controls.Add(Me.currentPictureBox)
+        '
+        'newPictureBox
+        '
+        Me.newPictureBox.Name = "newPictureBox"
+        Me.Controls.Add(Me.newPictureBox)
+        '
+        'blueBorderPanel1
+        '
+        Me.blueBorderPanel1.Name = "blueBorderPanel1"
+        Me.Controls.Add(Me.blueBorderPanel1)
+        '
+        'presetSymbolsDropDownButton
+        '
+        Me.presetSymbolsDropDownButton.Name = "presetSymbolsDropDownButton"
+        Me.Controls.Add(Me.presetSymbolsDropDownButton)
+        '
+        'fillTransparencySpinBox
+        '
+        Me.fillTransparencySpinBox.Name = "fillTransparencySpinBox"
+        Me.Controls.Add(Me.fillTransparencySpinBox)
+        '
+        'label142
+        '
+        Me.label142.Name = "label142"
+        Me.Controls.Add(Me.label142)
+        '
+        'borderColorTransparencySpinBox
+        '
+        Me.borderColorTransparencySpinBox.Name = "borderColorTransparencySpinBox"
+        Me.Controls.Add(Me.borderColorTransparencySpinBox)
+        '
+        'symbolHeadingPanel
+        '
+        Me.symbolHeadingPanel.Name = "symbolHeadingPanel"
+        Me.Controls.Add(Me.symbolHeadingPanel)
+        '
+        'borderHeadingPanel
+        '
+        Me.borderHeadingPanel.Name = "borderHeadingPanel"
+        Me.Controls.Add(Me.borderHeadingPanel)
+        '
+        'blueBorderPanel2
+        '
+        Me.blueBorderPanel2.Name = "blueBorderPanel2"
+        Me.Controls.Add(Me.blueBorderPanel2)
+        '
+        'blueBorderPanel3
+        '
+        Me.blueBorderPanel3.Name = "blueBorderPanel3"
+        Me.Controls.Add(Me.blueBorderPanel3)
+        '
+        'quickSymbolsPanel
+        '
+        Me.quickSymbolsPanel.Name = "quickSymbolsPanel"
+        Me.Controls.Add(Me.quickSymbolsPanel)
+        '
+        'selectPropertiesPanel
+        '
+        Me.selectPropertiesPanel.Name = "selectPropertiesPanel"
+        Me.Controls.Add(Me.selectPropertiesPanel)
+        '
+        'borderColorCheckBox
+        '
+        Me.borderColorCheckBox.Name = "borderColorCheckBox"
+        Me.Controls.Add(Me.borderColorCheckBox)
+        '
+        'borderWidthCheckBox
+        '
+        Me.borderWidthCheckBox.Name = "borderWidthCheckBox"
+        Me.Controls.Add(Me.borderWidthCheckBox)
+        '
+        'symbolSizeCheckBox
+        '
+        Me.symbolSizeCheckBox.Name = "symbolSizeCheckBox"
+        Me.Controls.Add(Me.symbolSizeCheckBox)
+        '
+        'symbolTransparencyCheckBox
+        '
+        Me.symbolTransparencyCheckBox.Name = "symbolTransparencyCheckBox"
+        Me.Controls.Add(Me.symbolTransparencyCheckBox)
+        '
+        'symbolFillCheckBox
+        '
+        Me.symbolFillCheckBox.Name = "symbolFillCheckBox"
+        Me.Controls.Add(Me.symbolFillCheckBox)
+        '
+        'symbolShapeCheckBox
+        '
+        Me.symbolShapeCheckBox.Name = "symbolShapeCheckBox"
+        Me.Controls.Add(Me.symbolShapeCheckBox)
+        '
+        'borderTransparencyCheckBox
+        '
+        Me.borderTransparencyCheckBox.Name = "borderTransparencyCheckBox"
+        Me.Controls.Add(Me.borderTransparencyCheckBox)
+        '
+        'resetChangeAllButton
+        '
+        Me.resetChangeAllButton.Name = "resetChangeAllButton"
+        Me.Controls.Add(Me.resetChangeAllButton)
+        '
+        'noFillAvailableLabel
+        '
+        Me.noFillAvailableLabel.Name = "noFillAvailableLabel"
+        Me.Controls.Add(Me.noFillAvailableLabel)
+        '
+        'fillChangeAllPanel
+        '
+        Me.fillChangeAllPanel.Name = "fillChangeAllPanel"
+        Me.Controls.Add(Me.fillChangeAllPanel)
+        '
+        'groupsRadioButton
+        '
+        Me.groupsRadioButton.Name = "groupsRadioButton"
+        Me.Controls.Add(Me.groupsRadioButton)
+        '
+        'defaultsRadioButton
+        '
+        Me.defaultsRadioButton.Name = "defaultsRadioButton"
+        Me.Controls.Add(Me.defaultsRadioButton)
+        '
+        'singleCustomRadioButton
+        '
+        Me.singleCustomRadioButton.Name = "singleCustomRadioButton"
+        Me.Controls.Add(Me.singleCustomRadioButton)
+        '
+        'symbolSizePanel
+        '
+        Me.symbolSizePanel.Name = "symbolSizePanel"
+        Me.Controls.Add(Me.symbolSizePanel)
+        '
+        'symbolFillPanel
+        '
+        Me.symbolFillPanel.Name = "symbolFillPanel"
+        Me.Controls.Add(Me.symbolFillPanel)
+        '
+        'symbolShapePanel
+        '
+        Me.symbolShapePanel.Name = "symbolShapePanel"
+        Me.Controls.Add(Me.symbolShapePanel)
+        '
+        'symbolTransparencyPanel
+        '
+        Me.symbolTransparencyPanel.Name = "symbolTransparencyPanel"
+        Me.Controls.Add(Me.symbolTransparencyPanel)
+        '
+        'borderTransparencyPanel
+        '
+        Me.borderTransparencyPanel.Name = "borderTransparencyPanel"
+        Me.Controls.Add(Me.borderTransparencyPanel)
         Me.ResumeLayout(False)
 
     End Sub
+
+    Friend WithEvents Button1 As RenlevoControls.ButtonNC
+    Friend WithEvents Button3 As RenlevoControls.ButtonNC
+    Friend WithEvents Button2 As RenlevoControls.ButtonNC
+    Friend WithEvents Button4 As RenlevoControls.ButtonNC
+    Friend WithEvents SplitButton3 As RenlevoControls.SplitButton
+    Friend WithEvents SplitButton2 As RenlevoControls.SplitButton
+    Friend WithEvents SplitButton1 As RenlevoControls.SplitButton
+    Friend WithEvents DropDownButton1 As RenlevoControls.DropDownButton
+    Friend WithEvents SpinBox1 As RenlevoControls.SpinBoxNC
+    Friend WithEvents SpinBox2 As RenlevoControls.SpinBoxNC
+    Friend WithEvents SpinBox4 As RenlevoControls.SpinBoxNC
+    Friend WithEvents SpinBox3 As RenlevoControls.SpinBoxNC
+    Friend WithEvents CheckBox6 As RenlevoControls.CheckBoxNC
+    Friend WithEvents CheckBox4 As RenlevoControls.CheckBoxNC
+    Friend WithEvents CheckBox3 As RenlevoControls.CheckBoxNC
+    Friend WithEvents CheckBox5 As RenlevoControls.CheckBoxNC
+    Friend WithEvents CheckBox2 As RenlevoControls.CheckBoxNC
+    Friend WithEvents CheckBox1 As RenlevoControls.CheckBoxNC
+    Friend WithEvents CheckBox7 As RenlevoControls.CheckBoxNC
+    Friend WithEvents RadioButton1 As RenlevoControls.RadioButtonNC
+    Friend WithEvents RadioButton3 As RenlevoControls.RadioButtonNC
+    Friend WithEvents RadioButton2 As RenlevoControls.RadioButtonNC
+    Friend WithEvents ToolTip1 As RenlevoControls.ToolTipNC
+    Friend WithEvents PictureBox1 As RenlevoControls.PictureBoxNC
+    Friend WithEvents Panel9 As RenlevoControls.PanelNC
+    Friend WithEvents Panel10 As RenlevoControls.PanelNC
+    Friend WithEvents Panel7 As RenlevoControls.PanelNC
+    Friend WithEvents Panel8 As RenlevoControls.PanelNC
+    Friend WithEvents Panel11 As RenlevoControls.PanelNC
+    Friend WithEvents PanelHeadingUnderlineTop1 As RenlevoControls.PanelHeadingUnderlineTop
+    Friend WithEvents PanelHeadingUnderlineTop2 As RenlevoControls.PanelHeadingUnderlineTop
+    Friend WithEvents PictureBox2 As RenlevoControls.PictureBoxNC
+    Friend WithEvents Panel6 As RenlevoControls.PanelNC
+    Friend WithEvents Panel5 As RenlevoControls.PanelNC
+    Friend WithEvents Panel3 As RenlevoControls.PanelNC
+    Friend WithEvents Label9 As RenlevoControls.LabelNC
+    Friend WithEvents Label10 As RenlevoControls.LabelNC
 End Class
 End Namespace
