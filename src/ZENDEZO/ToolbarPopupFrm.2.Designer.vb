@@ -18,7 +18,6 @@ Partial Public NotInheritable Class ToolbarPopupFrm
     Friend WithEvents _reportOptionsPanel As RenlevoControls.PanelBlueBorder
     Friend WithEvents _thirdContentPanel As RenlevoControls.PanelNC
     Friend WithEvents _outputProcCheck As RenlevoControls.CheckBoxNC
-    Friend WithEvents _secondLabel As RenlevoControls.LabelNC
     Friend WithEvents _valueLabelsCombo As RenlevoControls.ComboBoxNC
     Friend WithEvents _thirtyLabel As RenlevoControls.LabelNC
     Friend WithEvents _variableNamesCombo As RenlevoControls.ComboBoxNC
@@ -44,6 +43,5 @@ Partial Public NotInheritable Class ToolbarPopupFrm
     Friend WithEvents _ninthHeadingPanel As RenlevoControls.PanelHeadingUnderlineTop
     Friend WithEvents _allReportOptionsButton As RenlevoControls.ButtonNC
     Friend WithEvents _eighthHeadingPanel As RenlevoControls.PanelHeadingUnderlineTop
-    Friend WithEvents _firstHeadingLine As RenlevoControls.HeadingLine
 End Class
 End Namespace

@@ -25,10 +25,10 @@ Partial Public NotInheritable Class ToolbarPopupFrm
         _closeRequested = False
 
         'Make sure the tooltips for controls are set correctly
-        Dim hint As ToolTip = GetToolTipHint()
+        Dim hint As ToolTip = ToolTipHint
         Dim ctrl As Control = Me
         ToolTipHelper.ApplyToolTips(hint, ctrl)
-        SetToolTipHint(hint)
+        ToolTipHint = hint
 
         _closeRequested = True
     End Sub
@@ -59,13 +59,13 @@ Partial Public NotInheritable Class ToolbarPopupFrm
             Case PopupState.ThirdOption
                 ' Each setting is written to the config file only when it differs from the value
                 ' in GlobalSettings, so unchanged options leave the file alone.
-                If DirectCast(GetSizeCombo(), ComboBox).SelectedIndex <> GlobalSettings.PrimaryFontInfo Then
-                    GlobalSettings.PrimaryFontInfo = CType(DirectCast(GetSizeCombo(), ComboBox).SelectedIndex, AppEnums.DisplayStyle)
+                If DirectCast(SizeCombo, ComboBox).SelectedIndex <> GlobalSettings.PrimaryFontInfo Then
+                    GlobalSettings.PrimaryFontInfo = CType(DirectCast(SizeCombo, ComboBox).SelectedIndex, AppEnums.DisplayStyle)
                     ImageFactory.WriteIniValue(ImageFactory.GridArea.Default2, StringTable.ReadString(47435), StringTable.ReadString(261497), CStr(CInt(GlobalSettings.PrimaryFontInfo)), True)
                 End If
 
-                If DirectCast(GetThemeCombo(), ComboBox).SelectedIndex <> GlobalSettings.SecondaryFontInfo Then
-                    GlobalSettings.SecondaryFontInfo = CType(DirectCast(GetThemeCombo(), ComboBox).SelectedIndex, AppEnums.DisplayStyle)
+                If DirectCast(ThemeCombo, ComboBox).SelectedIndex <> GlobalSettings.SecondaryFontInfo Then
+                    GlobalSettings.SecondaryFontInfo = CType(DirectCast(ThemeCombo, ComboBox).SelectedIndex, AppEnums.DisplayStyle)
                     ImageFactory.WriteIniValue(ImageFactory.GridArea.Default2, StringTable.ReadString(47435), StringTable.ReadString(261524), CStr(CInt(GlobalSettings.SecondaryFontInfo)), True)
                 End If
 
@@ -98,8 +98,8 @@ Partial Public NotInheritable Class ToolbarPopupFrm
                     ImageFactory.WriteIniValue(ImageFactory.GridArea.Default2, StringTable.ReadString(47435), StringTable.ReadString(260761), GlobalSettings.TextLineIndex.ToString, True)
                 End If
 
-                If Math.Abs(CInt(GetOptionCheck().Checked)) <> GlobalSettings.SampleSizeCombined Then
-                    GlobalSettings.SampleSizeCombined = Math.Abs(CInt(GetOptionCheck().Checked))
+                If Math.Abs(CInt(OptionCheck.Checked)) <> GlobalSettings.SampleSizeCombined Then
+                    GlobalSettings.SampleSizeCombined = Math.Abs(CInt(OptionCheck.Checked))
                     ImageFactory.WriteIniValue(ImageFactory.GridArea.Default2, StringTable.ReadString(47435), StringTable.ReadString(261460), CStr(GlobalSettings.SampleSizeCombined), True)
                 End If
 
@@ -120,7 +120,7 @@ Partial Public NotInheritable Class ToolbarPopupFrm
     Private Sub ResizeToContent()
         ' Base height is the header plus the vertical padding of the backdrop and left border
         ' panels; each state then adds the height of its own panel.
-        Dim popupHeight As Integer = GetHeaderPanel().Height + GetFormBackdrop().Padding.Top + GetFormBackdrop().Padding.Bottom + GetLeftBorderPanel().Padding.Top + GetLeftBorderPanel().Padding.Bottom
+        Dim popupHeight As Integer = HeaderPanel.Height + FormBackdrop.Padding.Top + FormBackdrop.Padding.Bottom + LeftBorderPanel.Padding.Top + LeftBorderPanel.Padding.Bottom
         Dim popupWidth As Integer
 
         ' A state not listed here leaves popupWidth at 0.
@@ -131,23 +131,23 @@ Partial Public NotInheritable Class ToolbarPopupFrm
                 Me.Width = popupWidth
                 ' A height of 0 in MaximumSize sets no height limit, so only the width is capped,
                 ' at the button's width.
-                GetErrorLabel().MaximumSize = New Size(GetCancelButton().Width, 0)
-                GetVersionLabel().MaximumSize = GetErrorLabel().MaximumSize
-                popupHeight = popupHeight + GetBorderPanel().Height
+                ErrorLabel.MaximumSize = New Size(CancelButton.Width, 0)
+                VersionLabel.MaximumSize = ErrorLabel.MaximumSize
+                popupHeight = popupHeight + BorderPanel.Height
 
             Case PopupState.SecondOption
                 popupWidth = ImageFactory.ScaleValue(320)
                 Me.Width = popupWidth
-                GetCopyrightLabel().MaximumSize = New Size(GetResetButton().Width, 0)
-                popupHeight = popupHeight + GetTopBorderPanel().Height
+                CopyrightLabel.MaximumSize = New Size(ResetButton.Width, 0)
+                popupHeight = popupHeight + TopBorderPanel.Height
 
             Case PopupState.ThirdOption
                 popupWidth = ImageFactory.ScaleValue(400)
-                popupHeight = popupHeight + GetRightBorderPanel().Height
+                popupHeight = popupHeight + RightBorderPanel.Height
 
             Case PopupState.FourthOption
                 popupWidth = ImageFactory.ScaleValue(360)
-                popupHeight = popupHeight + GetBottomBorderPanel().Height
+                popupHeight = popupHeight + BottomBorderPanel.Height
 
         End Select
 
@@ -178,7 +178,7 @@ Partial Public NotInheritable Class ToolbarPopupFrm
         If _closeRequested = True Then
             AppHost.Forms.GetActiveForm().FilterSubs(2, _ownerForm)
             ' Printing can be enabled only while page display is checked.
-            GetPrintCheck().Enabled = GetShowPagesCheck().Checked
+            PrintCheck.Enabled = ShowPagesCheck.Checked
             RefreshErrorLabel()
             ResizeToContent()
         End If
@@ -195,23 +195,23 @@ Partial Public NotInheritable Class ToolbarPopupFrm
         ' The row count line shows only when every beta is valid and row indices exist; otherwise
         ' the error label reports the failure.
         If AppHost.Forms.GetActiveForm().FilterState.AllBetasValid = True Then
-            CType(GetErrorLabel(), Label).Text = _cachedTitle
+            CType(ErrorLabel, Label).Text = _cachedTitle
 
             If AppHost.Forms.GetActiveForm().FilterState.HasRowIndices Then
-                CType(GetVersionLabel(), Label).Visible = True
-                CType(GetVersionLabel(), Label).Text = StringTable.ReadString(511806) & CStr(AppHost.Forms.GetActiveForm().FilterState.RowCount) & StringTable.ReadString(511829) & CStr(AppHost.Forms.GetActiveForm().FilterState.Rows)
+                CType(VersionLabel, Label).Visible = True
+                CType(VersionLabel, Label).Text = StringTable.ReadString(511806) & CStr(AppHost.Forms.GetActiveForm().FilterState.RowCount) & StringTable.ReadString(511829) & CStr(AppHost.Forms.GetActiveForm().FilterState.Rows)
             Else
-                CType(GetVersionLabel(), Label).Visible = False
+                CType(VersionLabel, Label).Visible = False
             End If
 
         Else
 
-            CType(GetVersionLabel(), Label).Visible = False
+            CType(VersionLabel, Label).Visible = False
 
             If AppHost.Forms.GetActiveForm().FilterState.Status.HasError Then
-                CType(GetErrorLabel(), Label).Text = StringTable.ReadString(511854)
+                CType(ErrorLabel, Label).Text = StringTable.ReadString(511854)
             Else
-                CType(GetErrorLabel(), Label).Text = StringTable.ReadString(511877)
+                CType(ErrorLabel, Label).Text = StringTable.ReadString(511877)
             End If
 
         End If

@@ -46,9 +46,9 @@ Partial Public NotInheritable Class ToolbarPopupFrm
 			Reporting.AppHost.ActiveDataFactory.GetActiveForm().ToggleAutoRecalcTransState()
 			' This is read after the toggle, so the button follows the new state: it is enabled
 			' only while bDataRankOrTrans is False.
-			GetApplyButton().Enabled = Not Reporting.AppHost.ActiveDataFactory.GetActiveForm()._columnSelection.bDataRankOrTrans
+			ApplyButton.Enabled = Not Reporting.AppHost.ActiveDataFactory.GetActiveForm()._columnSelection.bDataRankOrTrans
 			' The font keeps its family and size but drops any bold or italic.
-			GetApplyButton().Font = New Font(GetApplyButton().Font, Drawing.FontStyle.Regular)
+			ApplyButton.Font = New Font(ApplyButton.Font, Drawing.FontStyle.Regular)
 		End If
 	End Sub
 	

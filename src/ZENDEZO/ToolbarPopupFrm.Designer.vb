@@ -9,6 +9,103 @@ Partial Class ToolbarPopupFrm
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
+        Me.PanelFormBack1 = New RenlevoControls.PanelFormBack()
+        Me.Panel_Close = New RenlevoControls.PanelNC()
+        Me.Panel_Filter = New RenlevoControls.PanelBlueBorder()
+        Me.PanelNC1 = New RenlevoControls.PanelNC()
+        Me.Btn_Close = New RenlevoControls.ButtonNC()
+        Me.PanelBlueBorder2 = New RenlevoControls.PanelBlueBorder()
+        Me.Btn_EditFilter = New RenlevoControls.ButtonNC()
+        Me.CheckBox_FilterActive = New RenlevoControls.CheckBoxNC()
+        Me.CheckBox_FilterHideRows = New RenlevoControls.CheckBoxNC()
+        Me.Panel_GroupBy = New RenlevoControls.PanelBlueBorder()
+        Me.PanelNC2 = New RenlevoControls.PanelNC()
+        Me.CheckBox_GroupByActive = New RenlevoControls.CheckBoxNC()
+        Me.Btn_EditGroupBy = New RenlevoControls.ButtonNC()
+        Me.Panel_ReportOptions = New RenlevoControls.PanelBlueBorder()
+        Me.PanelNC3 = New RenlevoControls.PanelNC()
+        Me.CheckBox_OutputProcSettings = New RenlevoControls.CheckBoxNC()
+        Me.LabelNC2 = New RenlevoControls.LabelNC()
+        Me.DropDown_ValueLabels = New RenlevoControls.ComboBoxNC()
+        Me.LabelNC30 = New RenlevoControls.LabelNC()
+        Me.DropDown_VariableNames = New RenlevoControls.ComboBoxNC()
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip()
+        Me.Label_FilterStatement = New RenlevoControls.LabelNC()
+        Me.Label_FilterTitle = New RenlevoControls.LabelNC()
+        Me.Label_Result = New RenlevoControls.LabelNC()
+        Me.Label_GroupByColumns = New RenlevoControls.LabelNC()
+        Me.Label_GroupByTitle = New RenlevoControls.LabelNC()
+        Me.Panel_Transformation = New RenlevoControls.PanelBlueBorder()
+        Me.PanelNC5 = New RenlevoControls.PanelNC()
+        Me.Btn_Transformation = New RenlevoControls.ButtonNC()
+        Me.Btn_IfThenTransformation = New RenlevoControls.ButtonNC()
+        Me.Btn_RecodeTransformation = New RenlevoControls.ButtonNC()
+        Me.CheckBox_AutoRecalc = New RenlevoControls.CheckBoxNC()
+        Me.Btn_RecalcAllTransformations = New RenlevoControls.ButtonNC()
+        Me.PanelHeadingUnderlineTop2 = New RenlevoControls.PanelHeadingUnderlineTop()
+        Me.PanelHeadingUnderlineTop1 = New RenlevoControls.PanelHeadingUnderlineTop()
+        Me.PanelHeadingUnderlineTop3 = New RenlevoControls.PanelHeadingUnderlineTop()
+        Me.PanelHeadingUnderlineTop4 = New RenlevoControls.PanelHeadingUnderlineTop()
+        Me.PanelHeadingUnderlineTop6 = New RenlevoControls.PanelHeadingUnderlineTop()
+        Me.PanelHeadingUnderlineTop5 = New RenlevoControls.PanelHeadingUnderlineTop()
+        Me.PanelHeadingUnderlineTop9 = New RenlevoControls.PanelHeadingUnderlineTop()
+        Me.Btn_AllReportOptions = New RenlevoControls.ButtonNC()
+        Me.PanelHeadingUnderlineTop8 = New RenlevoControls.PanelHeadingUnderlineTop()
+        Me.HeadingLine1 = New RenlevoControls.HeadingLine()
+        Me.CheckBox_AutosaveProcSettings = New RenlevoControls.CheckBoxNC()
+        Me.HeadingLine4 = New RenlevoControls.HeadingLine()
+        Me.HeadingLine3 = New RenlevoControls.HeadingLine()
+        Me.Spin_FooterFontSize = New RenlevoControls.SpinBoxNC()
+        Me.LabelNC1 = New RenlevoControls.LabelNC()
+        Me.HeadingLine2 = New RenlevoControls.HeadingLine()
+        Me.Spin_ReportFontSize = New RenlevoControls.SpinBoxNC()
+        Me.CheckBox_PageBreaks = New RenlevoControls.CheckBoxNC()
+        Me.ComboBox_FontName = New RenlevoControls.ComboBoxNC()
+        Me.LabelNC3 = New RenlevoControls.LabelNC()
+        Me.LabelNC4 = New RenlevoControls.LabelNC()
+        Me.DropDown_PageOrientation = New RenlevoControls.ComboBoxNC()
+        Me.LabelNC17 = New RenlevoControls.LabelNC()
+        Me._formBackPanel = New RenlevoControls.PanelFormBack()
+        Me._closePanel = New RenlevoControls.PanelNC()
+        Me._filterPanel = New RenlevoControls.PanelBlueBorder()
+        Me._firstContentPanel = New RenlevoControls.PanelNC()
+        Me._closeButton = New RenlevoControls.ButtonNC()
+        Me._secondBorderPanel = New RenlevoControls.PanelBlueBorder()
+        Me._editFilterButton = New RenlevoControls.ButtonNC()
+        Me._filterActiveCheck = New RenlevoControls.CheckBoxNC()
+        Me._filterHideRowsCheck = New RenlevoControls.CheckBoxNC()
+        Me._groupByPanel = New RenlevoControls.PanelBlueBorder()
+        Me._secondContentPanel = New RenlevoControls.PanelNC()
+        Me._groupByActiveCheck = New RenlevoControls.CheckBoxNC()
+        Me._editGroupByButton = New RenlevoControls.ButtonNC()
+        Me._reportOptionsPanel = New RenlevoControls.PanelBlueBorder()
+        Me._thirdContentPanel = New RenlevoControls.PanelNC()
+        Me._outputProcCheck = New RenlevoControls.CheckBoxNC()
+        Me._valueLabelsCombo = New RenlevoControls.ComboBoxNC()
+        Me._thirtyLabel = New RenlevoControls.LabelNC()
+        Me._variableNamesCombo = New RenlevoControls.ComboBoxNC()
+        Me._toolTip = New System.Windows.Forms.ToolTip()
+        Me._filterStatementLabel = New RenlevoControls.LabelNC()
+        Me._filterTitleLabel = New RenlevoControls.LabelNC()
+        Me._resultLabel = New RenlevoControls.LabelNC()
+        Me._groupByColumnsLabel = New RenlevoControls.LabelNC()
+        Me._groupByTitleLabel = New RenlevoControls.LabelNC()
+        Me._transformationPanel = New RenlevoControls.PanelBlueBorder()
+        Me._fifthContentPanel = New RenlevoControls.PanelNC()
+        Me._transformationButton = New RenlevoControls.ButtonNC()
+        Me._ifThenButton = New RenlevoControls.ButtonNC()
+        Me._recodeButton = New RenlevoControls.ButtonNC()
+        Me._autoRecalcCheck = New RenlevoControls.CheckBoxNC()
+        Me._recalcAllButton = New RenlevoControls.ButtonNC()
+        Me._secondHeadingPanel = New RenlevoControls.PanelHeadingUnderlineTop()
+        Me._firstHeadingPanel = New RenlevoControls.PanelHeadingUnderlineTop()
+        Me._thirdHeadingPanel = New RenlevoControls.PanelHeadingUnderlineTop()
+        Me._fourthHeadingPanel = New RenlevoControls.PanelHeadingUnderlineTop()
+        Me._sixthHeadingPanel = New RenlevoControls.PanelHeadingUnderlineTop()
+        Me._fifthHeadingPanel = New RenlevoControls.PanelHeadingUnderlineTop()
+        Me._ninthHeadingPanel = New RenlevoControls.PanelHeadingUnderlineTop()
+        Me._allReportOptionsButton = New RenlevoControls.ButtonNC()
+        Me._eighthHeadingPanel = New RenlevoControls.PanelHeadingUnderlineTop()
         Me._components = New System.ComponentModel.Container()
         Me.FormBackdrop = New PanelFormBack()
         Me.BottomBorderPanel = New PanelBlueBorder()
@@ -845,9 +942,534 @@ Partial Class ToolbarPopupFrm
         Me.HeadingUnderlineAccent.PerformLayout()
         Me.HeaderPanel.ResumeLayout(False)
         Me.LeftBorderPanel.ResumeLayout(False)
+        '
+        'PanelFormBack1
+        '
+        Me.PanelFormBack1.Name = "PanelFormBack1"
+        Me.Controls.Add(Me.PanelFormBack1)
+        '
+        'Panel_Close
+        '
+        Me.Panel_Close.Name = "Panel_Close"
+        Me.Controls.Add(Me.Panel_Close)
+        '
+        'Panel_Filter
+        '
+        Me.Panel_Filter.Name = "Panel_Filter"
+        Me.Controls.Add(Me.Panel_Filter)
+        '
+        'PanelNC1
+        '
+        Me.PanelNC1.Name = "PanelNC1"
+        Me.Controls.Add(Me.PanelNC1)
+        '
+        'Btn_Close
+        '
+        Me.Btn_Close.Name = "Btn_Close"
+        Me.Controls.Add(Me.Btn_Close)
+        '
+        'PanelBlueBorder2
+        '
+        Me.PanelBlueBorder2.Name = "PanelBlueBorder2"
+        Me.Controls.Add(Me.PanelBlueBorder2)
+        '
+        'Btn_EditFilter
+        '
+        Me.Btn_EditFilter.Name = "Btn_EditFilter"
+        Me.Controls.Add(Me.Btn_EditFilter)
+        '
+        'CheckBox_FilterActive
+        '
+        Me.CheckBox_FilterActive.Name = "CheckBox_FilterActive"
+        Me.Controls.Add(Me.CheckBox_FilterActive)
+        '
+        'CheckBox_FilterHideRows
+        '
+        Me.CheckBox_FilterHideRows.Name = "CheckBox_FilterHideRows"
+        Me.Controls.Add(Me.CheckBox_FilterHideRows)
+        '
+        'Panel_GroupBy
+        '
+        Me.Panel_GroupBy.Name = "Panel_GroupBy"
+        Me.Controls.Add(Me.Panel_GroupBy)
+        '
+        'PanelNC2
+        '
+        Me.PanelNC2.Name = "PanelNC2"
+        Me.Controls.Add(Me.PanelNC2)
+        '
+        'CheckBox_GroupByActive
+        '
+        Me.CheckBox_GroupByActive.Name = "CheckBox_GroupByActive"
+        Me.Controls.Add(Me.CheckBox_GroupByActive)
+        '
+        'Btn_EditGroupBy
+        '
+        Me.Btn_EditGroupBy.Name = "Btn_EditGroupBy"
+        Me.Controls.Add(Me.Btn_EditGroupBy)
+        '
+        'Panel_ReportOptions
+        '
+        Me.Panel_ReportOptions.Name = "Panel_ReportOptions"
+        Me.Controls.Add(Me.Panel_ReportOptions)
+        '
+        'PanelNC3
+        '
+        Me.PanelNC3.Name = "PanelNC3"
+        Me.Controls.Add(Me.PanelNC3)
+        '
+        'CheckBox_OutputProcSettings
+        '
+        Me.CheckBox_OutputProcSettings.Name = "CheckBox_OutputProcSettings"
+        Me.Controls.Add(Me.CheckBox_OutputProcSettings)
+        '
+        'LabelNC2
+        '
+        Me.LabelNC2.Name = "LabelNC2"
+        Me.Controls.Add(Me.LabelNC2)
+        '
+        'DropDown_ValueLabels
+        '
+        Me.DropDown_ValueLabels.Name = "DropDown_ValueLabels"
+        Me.Controls.Add(Me.DropDown_ValueLabels)
+        '
+        'LabelNC30
+        '
+        Me.LabelNC30.Name = "LabelNC30"
+        Me.Controls.Add(Me.LabelNC30)
+        '
+        'DropDown_VariableNames
+        '
+        Me.DropDown_VariableNames.Name = "DropDown_VariableNames"
+        Me.Controls.Add(Me.DropDown_VariableNames)
+        '
+        'Label_FilterStatement
+        '
+        Me.Label_FilterStatement.Name = "Label_FilterStatement"
+        Me.Controls.Add(Me.Label_FilterStatement)
+        '
+        'Label_FilterTitle
+        '
+        Me.Label_FilterTitle.Name = "Label_FilterTitle"
+        Me.Controls.Add(Me.Label_FilterTitle)
+        '
+        'Label_Result
+        '
+        Me.Label_Result.Name = "Label_Result"
+        Me.Controls.Add(Me.Label_Result)
+        '
+        'Label_GroupByColumns
+        '
+        Me.Label_GroupByColumns.Name = "Label_GroupByColumns"
+        Me.Controls.Add(Me.Label_GroupByColumns)
+        '
+        'Label_GroupByTitle
+        '
+        Me.Label_GroupByTitle.Name = "Label_GroupByTitle"
+        Me.Controls.Add(Me.Label_GroupByTitle)
+        '
+        'Panel_Transformation
+        '
+        Me.Panel_Transformation.Name = "Panel_Transformation"
+        Me.Controls.Add(Me.Panel_Transformation)
+        '
+        'PanelNC5
+        '
+        Me.PanelNC5.Name = "PanelNC5"
+        Me.Controls.Add(Me.PanelNC5)
+        '
+        'Btn_Transformation
+        '
+        Me.Btn_Transformation.Name = "Btn_Transformation"
+        Me.Controls.Add(Me.Btn_Transformation)
+        '
+        'Btn_IfThenTransformation
+        '
+        Me.Btn_IfThenTransformation.Name = "Btn_IfThenTransformation"
+        Me.Controls.Add(Me.Btn_IfThenTransformation)
+        '
+        'Btn_RecodeTransformation
+        '
+        Me.Btn_RecodeTransformation.Name = "Btn_RecodeTransformation"
+        Me.Controls.Add(Me.Btn_RecodeTransformation)
+        '
+        'CheckBox_AutoRecalc
+        '
+        Me.CheckBox_AutoRecalc.Name = "CheckBox_AutoRecalc"
+        Me.Controls.Add(Me.CheckBox_AutoRecalc)
+        '
+        'Btn_RecalcAllTransformations
+        '
+        Me.Btn_RecalcAllTransformations.Name = "Btn_RecalcAllTransformations"
+        Me.Controls.Add(Me.Btn_RecalcAllTransformations)
+        '
+        'PanelHeadingUnderlineTop2
+        '
+        Me.PanelHeadingUnderlineTop2.Name = "PanelHeadingUnderlineTop2"
+        Me.Controls.Add(Me.PanelHeadingUnderlineTop2)
+        '
+        'PanelHeadingUnderlineTop1
+        '
+        Me.PanelHeadingUnderlineTop1.Name = "PanelHeadingUnderlineTop1"
+        Me.Controls.Add(Me.PanelHeadingUnderlineTop1)
+        '
+        'PanelHeadingUnderlineTop3
+        '
+        Me.PanelHeadingUnderlineTop3.Name = "PanelHeadingUnderlineTop3"
+        Me.Controls.Add(Me.PanelHeadingUnderlineTop3)
+        '
+        'PanelHeadingUnderlineTop4
+        '
+        Me.PanelHeadingUnderlineTop4.Name = "PanelHeadingUnderlineTop4"
+        Me.Controls.Add(Me.PanelHeadingUnderlineTop4)
+        '
+        'PanelHeadingUnderlineTop6
+        '
+        Me.PanelHeadingUnderlineTop6.Name = "PanelHeadingUnderlineTop6"
+        Me.Controls.Add(Me.PanelHeadingUnderlineTop6)
+        '
+        'PanelHeadingUnderlineTop5
+        '
+        Me.PanelHeadingUnderlineTop5.Name = "PanelHeadingUnderlineTop5"
+        Me.Controls.Add(Me.PanelHeadingUnderlineTop5)
+        '
+        'PanelHeadingUnderlineTop9
+        '
+        Me.PanelHeadingUnderlineTop9.Name = "PanelHeadingUnderlineTop9"
+        Me.Controls.Add(Me.PanelHeadingUnderlineTop9)
+        '
+        'Btn_AllReportOptions
+        '
+        Me.Btn_AllReportOptions.Name = "Btn_AllReportOptions"
+        Me.Controls.Add(Me.Btn_AllReportOptions)
+        '
+        'PanelHeadingUnderlineTop8
+        '
+        Me.PanelHeadingUnderlineTop8.Name = "PanelHeadingUnderlineTop8"
+        Me.Controls.Add(Me.PanelHeadingUnderlineTop8)
+        '
+        'HeadingLine1
+        '
+        Me.HeadingLine1.Name = "HeadingLine1"
+        Me.Controls.Add(Me.HeadingLine1)
+        '
+        'CheckBox_AutosaveProcSettings
+        '
+        Me.CheckBox_AutosaveProcSettings.Name = "CheckBox_AutosaveProcSettings"
+        Me.Controls.Add(Me.CheckBox_AutosaveProcSettings)
+        '
+        'HeadingLine4
+        '
+        Me.HeadingLine4.Name = "HeadingLine4"
+        Me.Controls.Add(Me.HeadingLine4)
+        '
+        'HeadingLine3
+        '
+        Me.HeadingLine3.Name = "HeadingLine3"
+        Me.Controls.Add(Me.HeadingLine3)
+        '
+        'Spin_FooterFontSize
+        '
+        Me.Spin_FooterFontSize.Name = "Spin_FooterFontSize"
+        Me.Controls.Add(Me.Spin_FooterFontSize)
+        '
+        'LabelNC1
+        '
+        Me.LabelNC1.Name = "LabelNC1"
+        Me.Controls.Add(Me.LabelNC1)
+        '
+        'HeadingLine2
+        '
+        Me.HeadingLine2.Name = "HeadingLine2"
+        Me.Controls.Add(Me.HeadingLine2)
+        '
+        'Spin_ReportFontSize
+        '
+        Me.Spin_ReportFontSize.Name = "Spin_ReportFontSize"
+        Me.Controls.Add(Me.Spin_ReportFontSize)
+        '
+        'CheckBox_PageBreaks
+        '
+        Me.CheckBox_PageBreaks.Name = "CheckBox_PageBreaks"
+        Me.Controls.Add(Me.CheckBox_PageBreaks)
+        '
+        'ComboBox_FontName
+        '
+        Me.ComboBox_FontName.Name = "ComboBox_FontName"
+        Me.Controls.Add(Me.ComboBox_FontName)
+        '
+        'LabelNC3
+        '
+        Me.LabelNC3.Name = "LabelNC3"
+        Me.Controls.Add(Me.LabelNC3)
+        '
+        'LabelNC4
+        '
+        Me.LabelNC4.Name = "LabelNC4"
+        Me.Controls.Add(Me.LabelNC4)
+        '
+        'DropDown_PageOrientation
+        '
+        Me.DropDown_PageOrientation.Name = "DropDown_PageOrientation"
+        Me.Controls.Add(Me.DropDown_PageOrientation)
+        '
+        'LabelNC17
+        '
+        Me.LabelNC17.Name = "LabelNC17"
+        Me.Controls.Add(Me.LabelNC17)
+        '
+        '_formBackPanel
+        '
+        Me._formBackPanel.Name = "_formBackPanel"
+        Me.Controls.Add(Me._formBackPanel)
+        '
+        '_closePanel
+        '
+        Me._closePanel.Name = "_closePanel"
+        Me.Controls.Add(Me._closePanel)
+        '
+        '_filterPanel
+        '
+        Me._filterPanel.Name = "_filterPanel"
+        Me.Controls.Add(Me._filterPanel)
+        '
+        '_firstContentPanel
+        '
+        Me._firstContentPanel.Name = "_firstContentPanel"
+        Me.Controls.Add(Me._firstContentPanel)
+        '
+        '_closeButton
+        '
+        Me._closeButton.Name = "_closeButton"
+        Me.Controls.Add(Me._closeButton)
+        '
+        '_secondBorderPanel
+        '
+        Me._secondBorderPanel.Name = "_secondBorderPanel"
+        Me.Controls.Add(Me._secondBorderPanel)
+        '
+        '_editFilterButton
+        '
+        Me._editFilterButton.Name = "_editFilterButton"
+        Me.Controls.Add(Me._editFilterButton)
+        '
+        '_filterActiveCheck
+        '
+        Me._filterActiveCheck.Name = "_filterActiveCheck"
+        Me.Controls.Add(Me._filterActiveCheck)
+        '
+        '_filterHideRowsCheck
+        '
+        Me._filterHideRowsCheck.Name = "_filterHideRowsCheck"
+        Me.Controls.Add(Me._filterHideRowsCheck)
+        '
+        '_groupByPanel
+        '
+        Me._groupByPanel.Name = "_groupByPanel"
+        Me.Controls.Add(Me._groupByPanel)
+        '
+        '_secondContentPanel
+        '
+        Me._secondContentPanel.Name = "_secondContentPanel"
+        Me.Controls.Add(Me._secondContentPanel)
+        '
+        '_groupByActiveCheck
+        '
+        Me._groupByActiveCheck.Name = "_groupByActiveCheck"
+        Me.Controls.Add(Me._groupByActiveCheck)
+        '
+        '_editGroupByButton
+        '
+        Me._editGroupByButton.Name = "_editGroupByButton"
+        Me.Controls.Add(Me._editGroupByButton)
+        '
+        '_reportOptionsPanel
+        '
+        Me._reportOptionsPanel.Name = "_reportOptionsPanel"
+        Me.Controls.Add(Me._reportOptionsPanel)
+        '
+        '_thirdContentPanel
+        '
+        Me._thirdContentPanel.Name = "_thirdContentPanel"
+        Me.Controls.Add(Me._thirdContentPanel)
+        '
+        '_outputProcCheck
+        '
+        Me._outputProcCheck.Name = "_outputProcCheck"
+        Me.Controls.Add(Me._outputProcCheck)
+        '
+        '
+        Me.Controls.Add(Me.SecondLabel)
+        '
+        '_valueLabelsCombo
+        '
+        Me._valueLabelsCombo.Name = "_valueLabelsCombo"
+        Me.Controls.Add(Me._valueLabelsCombo)
+        '
+        '_thirtyLabel
+        '
+        Me._thirtyLabel.Name = "_thirtyLabel"
+        Me.Controls.Add(Me._thirtyLabel)
+        '
+        '_variableNamesCombo
+        '
+        Me._variableNamesCombo.Name = "_variableNamesCombo"
+        Me.Controls.Add(Me._variableNamesCombo)
+        '
+        '_filterStatementLabel
+        '
+        Me._filterStatementLabel.Name = "_filterStatementLabel"
+        Me.Controls.Add(Me._filterStatementLabel)
+        '
+        '_filterTitleLabel
+        '
+        Me._filterTitleLabel.Name = "_filterTitleLabel"
+        Me.Controls.Add(Me._filterTitleLabel)
+        '
+        '_resultLabel
+        '
+        Me._resultLabel.Name = "_resultLabel"
+        Me.Controls.Add(Me._resultLabel)
+        '
+        '_groupByColumnsLabel
+        '
+        Me._groupByColumnsLabel.Name = "_groupByColumnsLabel"
+        Me.Controls.Add(Me._groupByColumnsLabel)
+        '
+        '_groupByTitleLabel
+        '
+        Me._groupByTitleLabel.Name = "_groupByTitleLabel"
+        Me.Controls.Add(Me._groupByTitleLabel)
+        '
+        '_transformationPanel
+        '
+        Me._transformationPanel.Name = "_transformationPanel"
+        Me.Controls.Add(Me._transformationPanel)
+        '
+        '_fifthContentPanel
+        '
+        Me._fifthContentPanel.Name = "_fifthContentPanel"
+        Me.Controls.Add(Me._fifthContentPanel)
+        '
+        '_transformationButton
+        '
+        Me._transformationButton.Name = "_transformationButton"
+        Me.Controls.Add(Me._transformationButton)
+        '
+        '_ifThenButton
+        '
+        Me._ifThenButton.Name = "_ifThenButton"
+        Me.Controls.Add(Me._ifThenButton)
+        '
+        '_recodeButton
+        '
+        Me._recodeButton.Name = "_recodeButton"
+        Me.Controls.Add(Me._recodeButton)
+        '
+        '_autoRecalcCheck
+        '
+        Me._autoRecalcCheck.Name = "_autoRecalcCheck"
+        Me.Controls.Add(Me._autoRecalcCheck)
+        '
+        '_recalcAllButton
+        '
+        Me._recalcAllButton.Name = "_recalcAllButton"
+        Me.Controls.Add(Me._recalcAllButton)
+        '
+        '_secondHeadingPanel
+        '
+        Me._secondHeadingPanel.Name = "_secondHeadingPanel"
+        Me.Controls.Add(Me._secondHeadingPanel)
+        '
+        '_firstHeadingPanel
+        '
+        Me._firstHeadingPanel.Name = "_firstHeadingPanel"
+        Me.Controls.Add(Me._firstHeadingPanel)
+        '
+        '_thirdHeadingPanel
+        '
+        Me._thirdHeadingPanel.Name = "_thirdHeadingPanel"
+        Me.Controls.Add(Me._thirdHeadingPanel)
+        '
+        '_fourthHeadingPanel
+        '
+        Me._fourthHeadingPanel.Name = "_fourthHeadingPanel"
+        Me.Controls.Add(Me._fourthHeadingPanel)
+        '
+        '_sixthHeadingPanel
+        '
+        Me._sixthHeadingPanel.Name = "_sixthHeadingPanel"
+        Me.Controls.Add(Me._sixthHeadingPanel)
+        '
+        '_fifthHeadingPanel
+        '
+        Me._fifthHeadingPanel.Name = "_fifthHeadingPanel"
+        Me.Controls.Add(Me._fifthHeadingPanel)
+        '
+        '_ninthHeadingPanel
+        '
+        Me._ninthHeadingPanel.Name = "_ninthHeadingPanel"
+        Me.Controls.Add(Me._ninthHeadingPanel)
+        '
+        '_allReportOptionsButton
+        '
+        Me._allReportOptionsButton.Name = "_allReportOptionsButton"
+        Me.Controls.Add(Me._allReportOptionsButton)
+        '
+        '_eighthHeadingPanel
+        '
+        Me._eighthHeadingPanel.Name = "_eighthHeadingPanel"
+        Me.Controls.Add(Me._eighthHeadingPanel)
+        '
+        '
+        Me.Controls.Add(Me.FirstHeadingLine)
         Me.ResumeLayout(False)
 
     End Sub
 
+
+    Friend WithEvents ToolTipHint As RenlevoControls.ToolTipNC
+    Friend WithEvents SizeCombo As ComboBoxNC
+    Friend WithEvents ThemeCombo As ComboBoxNC
+    Friend WithEvents OptionCheck As CheckBoxNC
+    Friend WithEvents HeaderPanel As PanelNC
+    Friend WithEvents FormBackdrop As PanelFormBack
+    Friend WithEvents LeftBorderPanel As PanelBlueBorder
+    Friend WithEvents ErrorLabel As LabelNC
+    Friend WithEvents CancelButton As ButtonNC
+    Friend WithEvents VersionLabel As LabelNC
+    Friend WithEvents BorderPanel As PanelBlueBorder
+    Friend WithEvents CopyrightLabel As LabelNC
+    Friend WithEvents ResetButton As ButtonNC
+    Friend WithEvents TopBorderPanel As PanelBlueBorder
+    Friend WithEvents RightBorderPanel As PanelBlueBorder
+    Friend WithEvents BottomBorderPanel As PanelBlueBorder
+    Friend WithEvents PrintCheck As CheckBoxNC
+    Friend WithEvents ShowPagesCheck As CheckBoxNC
+    Friend WithEvents ApplyButton As ButtonNC
+    Friend WithEvents IconPanel As PanelNC
+    Friend WithEvents HeadingUnderlineTop As PanelHeadingUnderlineTop
+    Friend WithEvents HelpCheck As CheckBoxNC
+    Friend WithEvents HeadingUnderlineLeft As PanelHeadingUnderlineTop
+    Friend WithEvents OpenButton As ButtonNC
+    Friend WithEvents ExportButton As ButtonNC
+    Friend WithEvents BrowseButton As ButtonNC
+    Friend WithEvents MainContentPanel As PanelNC
+    Friend WithEvents HeadingUnderlineShadow As PanelHeadingUnderlineTop
+    Friend WithEvents ConfirmButton As ButtonNC
+    Friend WithEvents HeadingUnderlineGlow As PanelHeadingUnderlineTop
+    Friend WithEvents HeadingRule As HeadingLine
+    Friend WithEvents TitleLabel As LabelNC
+    Friend WithEvents SubtitleLabel As LabelNC
+    Friend WithEvents FooterPanel As PanelNC
+    Friend WithEvents HeadingUnderlineRight As PanelHeadingUnderlineTop
+    Friend WithEvents AllPagesCheck As CheckBoxNC
+    Friend WithEvents HeadingUnderlineBottom As PanelHeadingUnderlineTop
+    Friend WithEvents DateLabel As LabelNC
+    Friend WithEvents BodyPanel As PanelNC
+    Friend WithEvents HeadingUnderlineMiddle As PanelHeadingUnderlineTop
+    Friend WithEvents HeadingUnderlineAccent As PanelHeadingUnderlineTop
+    Friend WithEvents StatusLabel As LabelNC
+    Friend WithEvents SaveButton As ButtonNC
 End Class
 End Namespace

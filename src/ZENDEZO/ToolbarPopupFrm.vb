@@ -87,72 +87,72 @@ Partial Public NotInheritable Class ToolbarPopupFrm
       _ownerForm = owner
       ' All four panels start hidden. Each case below turns exactly one back on, and
       ' ResizeToContent then sizes the window to it.
-      GetRightBorderPanel().Visible = False
-      GetTopBorderPanel().Visible = False
-      GetBorderPanel().Visible = False
-      GetBottomBorderPanel().Visible = False
+      RightBorderPanel.Visible = False
+      TopBorderPanel.Visible = False
+      BorderPanel.Visible = False
+      BottomBorderPanel.Visible = False
       Select Case _popupState
          Case PopupState.Filter2
-            GetShowPagesCheck().Checked = Reporting.AppHost.ActiveDataFactory.GetActiveForm().FilterState.IsActive
-            GetPrintCheck().Checked = Reporting.AppHost.ActiveDataFactory.GetActiveForm().FilterState.HideRows
+            ShowPagesCheck.Checked = Reporting.AppHost.ActiveDataFactory.GetActiveForm().FilterState.IsActive
+            PrintCheck.Checked = Reporting.AppHost.ActiveDataFactory.GetActiveForm().FilterState.HideRows
             ' Hiding filtered rows only means something while the filter is active, so this box
             ' stays disabled until the filter is on.
-            GetPrintCheck().Enabled = GetShowPagesCheck().Checked
-            GetBorderPanel().Visible = True
+            PrintCheck.Enabled = ShowPagesCheck.Checked
+            BorderPanel.Visible = True
             ' The statement is cut to 300 characters with an ellipsis so a long filter cannot
             ' stretch the popup.
             _cachedTitle = Reporting.ChartHelpers.TruncateWithEllipsis(Reporting.AppHost.ActiveDataFactory.GetActiveForm().FilterState.Filter.Statement, 300)
             RefreshErrorLabel()
          Case PopupState.GroupBy
-            GetAllPagesCheck().Checked = Reporting.AppHost.ActiveDataFactory.GetActiveForm().GroupSettings.GroupByON
-            GetTopBorderPanel().Visible = True
+            AllPagesCheck.Checked = Reporting.AppHost.ActiveDataFactory.GetActiveForm().GroupSettings.GroupByON
+            TopBorderPanel.Visible = True
             Reporting.ProcDataHelpers.ApplyGrouping(Global.Enums.ProcessKind.None, True, False, groupInfo)
             ' With no group-by columns, fixed strings from the string table replace the count and
             ' the column list.
             If groupInfo.NumGroupByColumns > 0 Then
                ' The caption puts the column count between two string-table pieces.
-               GetDateLabel().Text = Reporting.StringTable.ReadString(511890) & CStr(groupInfo.NumGroupByColumns) & Reporting.StringTable.ReadString(429766)
+               DateLabel.Text = Reporting.StringTable.ReadString(511890) & CStr(groupInfo.NumGroupByColumns) & Reporting.StringTable.ReadString(429766)
                _cachedStatus = groupInfo.GroupByColumnList
             Else
-               GetDateLabel().Text = Reporting.StringTable.ReadString(510981)
+               DateLabel.Text = Reporting.StringTable.ReadString(510981)
                _cachedStatus = Reporting.StringTable.ReadString(511877)
             End If
             ' The same text is kept in _cachedStatus as well as shown in the label.
-            GetCopyrightLabel().Text = _cachedStatus
+            CopyrightLabel.Text = _cachedStatus
          Case PopupState.ReportOptions
-            GetRightBorderPanel().Visible = True
+            RightBorderPanel.Visible = True
             ' Each combo is filled through a ComboBox local and then handed back through its
             ' setter. Items must be loaded before SelectedIndex is set, because an index outside
             ' the item list throws ArgumentOutOfRangeException.
-            Dim combo As System.Windows.Forms.ComboBox = GetSizeCombo()
+            Dim combo As System.Windows.Forms.ComboBox = SizeCombo
             Reporting.ChartHelpers.FillComboFromDelimited(combo, Reporting.GlobalSettings.UpdateNotes(1901))
-            SetSizeCombo(CType(combo, RenlevoControls.ComboBoxNC))
+            SizeCombo = CType(combo, RenlevoControls.ComboBoxNC)
             ' The stored setting is used directly as the item index, so it must stay within the
             ' list built from the delimited text above.
-            GetSizeCombo().SelectedIndex = CInt(Reporting.GlobalSettings.PrimaryFontInfo)
-            combo = GetThemeCombo()
+            SizeCombo.SelectedIndex = CInt(Reporting.GlobalSettings.PrimaryFontInfo)
+            combo = ThemeCombo
             Reporting.ChartHelpers.FillComboFromDelimited(combo, Reporting.GlobalSettings.UpdateNotes(1902))
-            SetThemeCombo(CType(combo, RenlevoControls.ComboBoxNC))
-            GetThemeCombo().SelectedIndex = CInt(Reporting.GlobalSettings.SecondaryFontInfo)
+            ThemeCombo = CType(combo, RenlevoControls.ComboBoxNC)
+            ThemeCombo.SelectedIndex = CInt(Reporting.GlobalSettings.SecondaryFontInfo)
             combo = SecondComboBox
             Reporting.ChartHelpers.FillComboFromDelimited(combo, Reporting.GlobalSettings.UpdateNotes(1903))
             SecondComboBox = CType(combo, RenlevoControls.ComboBoxNC)
             SecondComboBox.SelectedIndex = CInt(Reporting.GlobalSettings.CurrentTemplateOptions)
             ' These settings are stored as numbers. Any nonzero value shows as checked.
             SecondCheckBox.Checked = Reporting.GlobalSettings.LegendFontSize <> 0
-            GetOptionCheck().Checked = Reporting.GlobalSettings.SampleSizeCombined <> 0
+            OptionCheck.Checked = Reporting.GlobalSettings.SampleSizeCombined <> 0
             FirstCheckBox.Checked = Reporting.GlobalSettings.ConfidenceLevelIndex <> 0
             SecondSpinBox.Value = CDec(Reporting.GlobalSettings.CurrentTextLine.Font.Size)
             FirstSpinBox.Value = CDec(Reporting.GlobalSettings.TextLineIndex)
          Case PopupState.Transformation
-            GetBottomBorderPanel().Visible = True
-            GetHelpCheck().Checked = Reporting.AppHost.ActiveDataFactory.GetActiveForm().ColumnInfoTable.AutoRecalc
+            BottomBorderPanel.Visible = True
+            HelpCheck.Checked = Reporting.AppHost.ActiveDataFactory.GetActiveForm().ColumnInfoTable.AutoRecalc
             ' Manual recalculation is offered only while automatic recalculation is off.
-            GetApplyButton().Enabled = Not Reporting.AppHost.ActiveDataFactory.GetActiveForm().ColumnInfoTable.AutoRecalc
+            ApplyButton.Enabled = Not Reporting.AppHost.ActiveDataFactory.GetActiveForm().ColumnInfoTable.AutoRecalc
             If Reporting.AppHost.ActiveDataFactory.GetActiveForm().ColumnInfoTable.NeedsRecalc Then
                ' A bold copy of the button's current font flags that transformations are waiting
                ' to be recalculated.
-               GetApplyButton().Font = New System.Drawing.Font(GetApplyButton().Font, System.Drawing.FontStyle.Bold)
+               ApplyButton.Font = New System.Drawing.Font(ApplyButton.Font, System.Drawing.FontStyle.Bold)
             End If
       End Select
       ' This must run after the visibility changes above so the window fits the one panel that is
