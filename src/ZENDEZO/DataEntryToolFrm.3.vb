@@ -288,7 +288,7 @@ Partial Public NotInheritable Class DataEntryToolFrm
 
 		' The SearchMode value is used as the item index, so the enum order must match the combo
 		' box items.
-		GetComboBoxNavigationType().SelectedIndex = _searchMode
+		ComboBoxNavigationType.SelectedIndex = _searchMode
 
 		Select Case _searchMode
 			Case SearchMode.Empty
@@ -341,7 +341,7 @@ Partial Public NotInheritable Class DataEntryToolFrm
 		' _suppressEvents also serves as the "data type column shown" flag that ResizeColumns
 		' reads.
 		_suppressEvents = d
-		GetCheckBoxDisplayDataType().Checked = d
+		CheckBoxDisplayDataType.Checked = d
 		GridSheet.Columns(1).Visible = _suppressEvents
 		ResizeColumns()
 		_isInitialized = True ' restore processing in autosize events and selected index change event for the checkbox
