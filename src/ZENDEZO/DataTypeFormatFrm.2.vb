@@ -97,22 +97,22 @@ Partial Public NotInheritable Class DataTypeFormatFrm
         If CType(sender, RadioButton).Checked = True Then
 
             ' If no radio is checked, the list and _currentDataType stay as they were.
-            If GetRadioButton3().Checked = True Then
+            If RadioButton3.Checked = True Then
                 PopulateListBox(0)
                 ' Restores the last selection for this data type. _lastListIndices must hold at
                 ' least three entries (slots 0 to 2, matching the list numbers passed to
                 ' PopulateListBox).
-                GetListBox2().SelectedIndex = _lastListIndices(0)
+                ListBox2.SelectedIndex = _lastListIndices(0)
                 _currentDataType = Reporting.Values.DataKind.Primary
 
-            ElseIf GetRadioButton2().Checked = True Then
+            ElseIf RadioButton2.Checked = True Then
                 PopulateListBox(1)
-                GetListBox2().SelectedIndex = _lastListIndices(1)
+                ListBox2.SelectedIndex = _lastListIndices(1)
                 _currentDataType = Reporting.Values.DataKind.Secondary
 
-            ElseIf GetRadioButton1().Checked = True Then
+            ElseIf RadioButton1.Checked = True Then
                 PopulateListBox(2)
-                GetListBox2().SelectedIndex = _lastListIndices(2)
+                ListBox2.SelectedIndex = _lastListIndices(2)
                 _currentDataType = Reporting.Values.DataKind.Tertiary
 
             End If

@@ -14,7 +14,7 @@ Partial Public NotInheritable Class DataTypeFormatFrm
 
 		Try
 
-			If GetRadioButton3().Checked = True Then
+			If RadioButton3.Checked = True Then
 
 				Dim posColor, negColor, zeroColor As Color
 				Dim posFmt, negFmt, zeroFmt As String
@@ -27,19 +27,19 @@ Partial Public NotInheritable Class DataTypeFormatFrm
 				negColor = posColor
 				zeroColor = posColor
 
-				GetLabel11().Visible = True
-				GetLabel12().Visible = True
-				GetLabel9().Visible = True
-				GetLabel6().Visible = True
-				GetLabel10().Visible = True
-				GetLabel7().Visible = True
-				get_labelNc6().Visible = True
-				get_sampleZeroLabel().Visible = True
+				Label11.Visible = True
+				Label12.Visible = True
+				Label9.Visible = True
+				Label6.Visible = True
+				Label10.Visible = True
+				Label7.Visible = True
+				LabelNC6.Visible = True
+				SampleZeroLabel.Visible = True
 
-				GetLabel9().Text = "Number Styles:"
-				get_labelNc19().Top = get_labelNc6().Top + 21
-				get_sampleTextLabel().Top = get_labelNc19().Top
-				Select Case GetListBox2().SelectedIndex
+				Label9.Text = "Number Styles:"
+				LabelNC19.Top = LabelNC6.Top + 21
+				SampleTextLabel.Top = LabelNC19.Top
+				Select Case ListBox2.SelectedIndex
 					Case 0
 						y = 12345.678901234567#
 						x = 0.98765432
@@ -50,7 +50,7 @@ Partial Public NotInheritable Class DataTypeFormatFrm
 
 						y = 12345.678901234567#
 						x = 0.98765432
-						formatString = AddIntegerPart(GetCheckBox1().Checked) + AddDecimalPart()
+						formatString = AddIntegerPart(CheckBox1.Checked) + AddDecimalPart()
 						AddNegativePart(formatString)
 
 					Case 2
@@ -94,13 +94,13 @@ Partial Public NotInheritable Class DataTypeFormatFrm
 						y = 123456789.0
 						formatString = AddSpecialFormat()
 
-						GetLabel7().Visible = False
+						Label7.Visible = False
 
 					Case 6
 
 						y = 12345.678901234567#
 
-						formatString = GetTextBox1().Text
+						formatString = TextBox1.Text
 
 				End Select
 
@@ -127,48 +127,48 @@ Partial Public NotInheritable Class DataTypeFormatFrm
 					zeroFmt = "#,##0.00"
 				End If
 
-				GetLabel6().ForeColor = posColor
-				GetLabel6().Text = Format(y, posFmt)
-				GetLabel7().ForeColor = negColor
+				Label6.ForeColor = posColor
+				Label6.Text = Format(y, posFmt)
+				Label7.ForeColor = negColor
 
 				' The negative sample uses -y so that the negative section and its colour apply.
-				GetLabel7().Text = Format(-y, negFmt)
+				Label7.Text = Format(-y, negFmt)
 
-				get_sampleZeroLabel().ForeColor = zeroColor
+				SampleZeroLabel.ForeColor = zeroColor
 
-				get_sampleZeroLabel().Text = Format(0.0, zeroFmt)
+				SampleZeroLabel.Text = Format(0.0, zeroFmt)
 
-				get_sampleTextLabel().ForeColor = fmt.DefaultForeColor
+				SampleTextLabel.ForeColor = fmt.DefaultForeColor
 
-				GetLabel12().Text = CStr(y)
+				Label12.Text = CStr(y)
 
 				' Only the first five styles refresh the radio button captions.
-				If GetListBox2().SelectedIndex <= 4 Then
+				If ListBox2.SelectedIndex <= 4 Then
 
-					GetRadioButton4().Text = Format(1234.5678901234567#, "" + posFmt)
-					GetRadioButton5().Text = Format(1234.5678901234567#, "" + posFmt + " [Black] @")
-					GetRadioButton9().Text = Format(1234.5678901234567#, "" + posFmt)
-					GetRadioButton8().Text = Format(1234.5678901234567#, "" + posFmt + " [Black] @")
+					RadioButton4.Text = Format(1234.5678901234567#, "" + posFmt)
+					RadioButton5.Text = Format(1234.5678901234567#, "" + posFmt + " [Black] @")
+					RadioButton9.Text = Format(1234.5678901234567#, "" + posFmt)
+					RadioButton8.Text = Format(1234.5678901234567#, "" + posFmt + " [Black] @")
 
 				End If
 
-			ElseIf GetRadioButton2().Checked = True Then
+			ElseIf RadioButton2.Checked = True Then
 
 				formatString = "#,##0.00"
 
-				GetLabel11().Visible = False
-				GetLabel12().Visible = False
-				GetLabel9().Visible = False
-				GetLabel6().Visible = False
-				GetLabel10().Visible = False
-				GetLabel7().Visible = False
-				get_labelNc6().Visible = False
-				get_sampleZeroLabel().Visible = False
+				Label11.Visible = False
+				Label12.Visible = False
+				Label9.Visible = False
+				Label6.Visible = False
+				Label10.Visible = False
+				Label7.Visible = False
+				LabelNC6.Visible = False
+				SampleZeroLabel.Visible = False
 
-				get_labelNc19().Top = GetLabel11().Top
-				get_sampleTextLabel().Top = get_labelNc19().Top
+				LabelNC19.Top = Label11.Top
+				SampleTextLabel.Top = LabelNC19.Top
 
-			ElseIf GetRadioButton1().Checked Then
+			ElseIf RadioButton1.Checked Then
 
 				Dim dt As Date
 				Dim formatStringDate As String
@@ -178,39 +178,39 @@ Partial Public NotInheritable Class DataTypeFormatFrm
 				dateColor = Color.Black
 				dt = #5/22/2002 7:32:15 AM#
 
-				GetLabel11().Visible = True
-				GetLabel12().Visible = True
-				GetLabel9().Visible = True
-				GetLabel6().Visible = True
-				GetLabel10().Visible = False
-				GetLabel7().Visible = False
-				get_labelNc6().Visible = False
-				get_sampleZeroLabel().Visible = False
+				Label11.Visible = True
+				Label12.Visible = True
+				Label9.Visible = True
+				Label6.Visible = True
+				Label10.Visible = False
+				Label7.Visible = False
+				LabelNC6.Visible = False
+				SampleZeroLabel.Visible = False
 
-				GetLabel9().Text = "Date Styles:"
-				get_labelNc19().Top = GetLabel10().Top
-				get_sampleTextLabel().Top = get_labelNc19().Top
-				GetLabel12().Text = Format(dt, "M/d/yy h:mm:ss AM/PM")
-				Select Case GetListBox2().SelectedIndex
+				Label9.Text = "Date Styles:"
+				LabelNC19.Top = Label10.Top
+				SampleTextLabel.Top = LabelNC19.Top
+				Label12.Text = Format(dt, "M/d/yy h:mm:ss AM/PM")
+				Select Case ListBox2.SelectedIndex
 
 					Case 0
 						formatString = "#,##0.00"
 
-						GetLabel6().Text = Format(dt, "M/d/yy h:mm AM/PM")
+						Label6.Text = Format(dt, "M/d/yy h:mm AM/PM")
 
 					Case 1
-						formatString = get_formatNewLabel().Text
+						formatString = FormatNewLabel.Text
 
 					Case 2
-						formatString = get_formatNewLabel().Text
+						formatString = FormatNewLabel.Text
 
 					Case 3
-						formatString = get_formatNewLabel().Text
+						formatString = FormatNewLabel.Text
 
 					Case 4
 						'"Custom"
 
-						formatString = GetTextBox1().Text
+						formatString = TextBox1.Text
 
 				End Select
 
@@ -224,13 +224,13 @@ Partial Public NotInheritable Class DataTypeFormatFrm
 					formatStringDate = "M/d/yy h:mm AM/PM"
 				End If
 
-				GetLabel6().Text = Format(dt, formatStringDate)
-				GetLabel6().ForeColor = dateColor
-				get_sampleTextLabel().ForeColor = ex.DefaultForeColor
+				Label6.Text = Format(dt, formatStringDate)
+				Label6.ForeColor = dateColor
+				SampleTextLabel.ForeColor = ex.DefaultForeColor
 			End If
 
 			' This runs after every branch, so the text branch also stores "#,##0.00".
-			get_formatNewLabel().Text = formatString
+			FormatNewLabel.Text = formatString
 
 		Catch Exc As Exception
 

@@ -63,7 +63,7 @@ Partial Public NotInheritable Class DataTypeFormatFrm
 					PI = SeriesModule.SplitByAnyChar(Format, StringTable.ReadString(78222), StrPart)
 					If PI > 2 Then
 						Option1 = 6
-						CType(GetTextBox1(), TextBox).Text = _currentVarInfo.Format
+						CType(TextBox1, TextBox).Text = _currentVarInfo.Format
 					Else
 						If UCase(Format) = StringTable.ReadString(383206) Or UCase(Format) = StringTable.ReadString(383191) Or Format = "" Then
 							Option1 = 0
@@ -95,10 +95,10 @@ Partial Public NotInheritable Class DataTypeFormatFrm
 									Option1 = 1
 								End If
 
-								For Each X In CType(GetComboBox1(), ComboBox).Items
+								For Each X In CType(ComboBox1, ComboBox).Items
 									If InStr(StrPart(1), CStr(X)) <> 0 Then
 										D_FI = CStr(X)
-										CType(GetComboBox1(), ComboBox).SelectedItem = X
+										CType(ComboBox1, ComboBox).SelectedItem = X
 										Option1 = 2
 
 										' The scan stops at the first match unless that match is
@@ -162,27 +162,27 @@ Partial Public NotInheritable Class DataTypeFormatFrm
 
 								If Format = Str Then
 
-									If NoSpace Then CType(GetCheckBox1(), CheckBox).Checked = True
+									If NoSpace Then CType(CheckBox1, CheckBox).Checked = True
 									If LHidden Then
 										If LFormatted Then
-											CType(GetRadioButton8(), RadioButton).Checked = True
+											CType(RadioButton8, RadioButton).Checked = True
 										Else
-											CType(GetRadioButton9(), RadioButton).Checked = True
+											CType(RadioButton9, RadioButton).Checked = True
 										End If
 									Else
 										If LFormatted Then
-											CType(GetRadioButton5(), RadioButton).Checked = True
+											CType(RadioButton5, RadioButton).Checked = True
 										Else
-											CType(GetRadioButton4(), RadioButton).Checked = True
+											CType(RadioButton4, RadioButton).Checked = True
 										End If
 									End If
 									' NumericUpDown.Value throws when Pointer lies outside the
 									' spin box range. The Catch then resets the option list to
 									' index 0.
-									CType(GetSpinBox1(), NumericUpDown).Value = Pointer
+									CType(SpinBox1, NumericUpDown).Value = Pointer
 								Else
 									Option1 = 6
-									CType(GetTextBox1(), TextBox).Text = _currentVarInfo.Format
+									CType(TextBox1, TextBox).Text = _currentVarInfo.Format
 								End If
 
 							Case 2
@@ -233,15 +233,15 @@ Partial Public NotInheritable Class DataTypeFormatFrm
 
 								If Format = Str Then
 
-									If furniture Then CType(GetCheckBox2(), CheckBox).Checked = True
+									If furniture Then CType(CheckBox2, CheckBox).Checked = True
 									If LRight Then
-										CType(GetRadioButton6(), RadioButton).Checked = True
+										CType(RadioButton6, RadioButton).Checked = True
 									Else
-										CType(GetRadioButton7(), RadioButton).Checked = True
+										CType(RadioButton7, RadioButton).Checked = True
 									End If
 
 
-									For Each FI In CType(GetComboBox1(), ComboBox).Items
+									For Each FI In CType(ComboBox1, ComboBox).Items
 										If InStr(StrPart(1), CStr(FI)) <> 0 Then
 											D_FI = CStr(FI)
 											Option1 = 2
@@ -251,22 +251,22 @@ Partial Public NotInheritable Class DataTypeFormatFrm
 
 									If LHidden Then
 										If LFormatted Then
-											CType(GetRadioButton8(), RadioButton).Checked = True
+											CType(RadioButton8, RadioButton).Checked = True
 										Else
-											CType(GetRadioButton9(), RadioButton).Checked = True
+											CType(RadioButton9, RadioButton).Checked = True
 										End If
 									Else
 										If LFormatted Then
-											CType(GetRadioButton5(), RadioButton).Checked = True
+											CType(RadioButton5, RadioButton).Checked = True
 										Else
-											CType(GetRadioButton4(), RadioButton).Checked = True
+											CType(RadioButton4, RadioButton).Checked = True
 										End If
 									End If
-									CType(GetSpinBox1(), NumericUpDown).Value = Pointer
+									CType(SpinBox1, NumericUpDown).Value = Pointer
 								Else
 
 									Option1 = 6
-									CType(GetTextBox1(), TextBox).Text = _currentVarInfo.Format
+									CType(TextBox1, TextBox).Text = _currentVarInfo.Format
 								End If
 
 							Case 3
@@ -304,25 +304,25 @@ Partial Public NotInheritable Class DataTypeFormatFrm
 
 								If Format = Str Then
 
-									If Minus Then CType(GetCheckBox3(), CheckBox).Checked = True
+									If Minus Then CType(CheckBox3, CheckBox).Checked = True
 									If LHidden Then
 										If LFormatted Then
-											CType(GetRadioButton8(), RadioButton).Checked = True
+											CType(RadioButton8, RadioButton).Checked = True
 										Else
-											CType(GetRadioButton9(), RadioButton).Checked = True
+											CType(RadioButton9, RadioButton).Checked = True
 										End If
 									Else
 										If LFormatted Then
-											CType(GetRadioButton5(), RadioButton).Checked = True
+											CType(RadioButton5, RadioButton).Checked = True
 										Else
-											CType(GetRadioButton4(), RadioButton).Checked = True
+											CType(RadioButton4, RadioButton).Checked = True
 										End If
 									End If
-									CType(GetSpinBox1(), NumericUpDown).Value = Pointer
+									CType(SpinBox1, NumericUpDown).Value = Pointer
 
 								Else
 									Option1 = 6
-									CType(GetTextBox1(), TextBox).Text = _currentVarInfo.Format
+									CType(TextBox1, TextBox).Text = _currentVarInfo.Format
 								End If
 
 
@@ -361,25 +361,25 @@ Partial Public NotInheritable Class DataTypeFormatFrm
 
 								If Format = Str Then
 
-									If LStars Then CType(GetCheckBox4(), CheckBox).Checked = True
+									If LStars Then CType(CheckBox4, CheckBox).Checked = True
 									If LHidden Then
 										If LFormatted Then
-											CType(GetRadioButton8(), RadioButton).Checked = True
+											CType(RadioButton8, RadioButton).Checked = True
 										Else
-											CType(GetRadioButton9(), RadioButton).Checked = True
+											CType(RadioButton9, RadioButton).Checked = True
 										End If
 									Else
 										If LFormatted Then
-											CType(GetRadioButton5(), RadioButton).Checked = True
+											CType(RadioButton5, RadioButton).Checked = True
 										Else
-											CType(GetRadioButton4(), RadioButton).Checked = True
+											CType(RadioButton4, RadioButton).Checked = True
 										End If
 									End If
-									CType(GetSpinBox1(), NumericUpDown).Value = Pointer
+									CType(SpinBox1, NumericUpDown).Value = Pointer
 
 								Else
 									Option1 = 6
-									CType(GetTextBox1(), TextBox).Text = _currentVarInfo.Format
+									CType(TextBox1, TextBox).Text = _currentVarInfo.Format
 								End If
 
 
@@ -391,7 +391,7 @@ Partial Public NotInheritable Class DataTypeFormatFrm
 								ChartHelpers.ScrollToItem(Index, formatSpecialListView)
 
 							Case 6
-								CType(GetTextBox1(), TextBox).Text = _currentVarInfo.Format
+								CType(TextBox1, TextBox).Text = _currentVarInfo.Format
 
 						End Select
 					End If
@@ -400,11 +400,11 @@ Partial Public NotInheritable Class DataTypeFormatFrm
 					' The option list selection is applied after the cases, so a fallback to 6
 					' inside a case is reflected here. Custom text then selects a list entry only
 					' on an exact text match.
-					CType(GetListBox2(), ListBox).SelectedIndex = Option1
+					CType(ListBox2, ListBox).SelectedIndex = Option1
 					If Option1 = 6 Then
-						For Each S In CType(GetListBox1(), ListBox).Items
-							If CType(GetTextBox1(), TextBox).Text = S Then
-								CType(GetListBox1(), ListBox).SelectedItem = S
+						For Each S In CType(ListBox1, ListBox).Items
+							If CType(TextBox1, TextBox).Text = S Then
+								CType(ListBox1, ListBox).SelectedItem = S
 								Exit For
 							End If
 						Next
@@ -481,7 +481,7 @@ Partial Public NotInheritable Class DataTypeFormatFrm
 
 
 					If DateFound Then
-						CType(GetListBox2(), ListBox).SelectedIndex = Option1
+						CType(ListBox2, ListBox).SelectedIndex = Option1
 						If DateIndex >= 0 Then
 							listViewFormatDate.Items(DateIndex).Selected = True
 							listViewFormatDate.Items(DateIndex).Focused = True
@@ -489,11 +489,11 @@ Partial Public NotInheritable Class DataTypeFormatFrm
 						End If
 					Else
 						' Index 4 is the custom entry for dates.
-						CType(GetListBox2(), ListBox).SelectedIndex = 4
-						CType(GetTextBox1(), TextBox).Text = Format
-						For Each Entry In CType(GetListBox1(), ListBox).Items
-							If CType(GetTextBox1(), TextBox).Text = Entry Then
-								CType(GetListBox1(), ListBox).SelectedItem = Entry
+						CType(ListBox2, ListBox).SelectedIndex = 4
+						CType(TextBox1, TextBox).Text = Format
+						For Each Entry In CType(ListBox1, ListBox).Items
+							If CType(TextBox1, TextBox).Text = Entry Then
+								CType(ListBox1, ListBox).SelectedItem = Entry
 								Exit For
 							End If
 						Next
@@ -506,7 +506,7 @@ Partial Public NotInheritable Class DataTypeFormatFrm
 
 		Catch ex As Exception
 			' Any failure while loading leaves the dialog on the first option.
-			CType(GetListBox2(), ListBox).SelectedIndex = 0
+			CType(ListBox2, ListBox).SelectedIndex = 0
 		End Try
 	End Sub
 End Class

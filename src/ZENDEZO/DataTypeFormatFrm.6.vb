@@ -7,22 +7,22 @@ Partial Public NotInheritable Class DataTypeFormatFrm
     Private Sub SelectDataTypeRadio()
         Select Case _currentVarInfo.DataType
             Case Values.DataKind.Secondary
-                GetRadioButton2().Checked = True
+                RadioButton2.Checked = True
             Case Values.DataKind.Tertiary
-                GetRadioButton1().Checked = True
+                RadioButton1.Checked = True
             Case Else
-                GetRadioButton3().Checked = True
+                RadioButton3.Checked = True
         End Select
     End Sub
 
     Private Sub ApplyDataType()
         Dim myInfo As AppEnums.VarInfoType
         ' If no data type radio is checked, DataType keeps the structure's default.
-        If GetRadioButton3().Checked Then
+        If RadioButton3.Checked Then
             myInfo.DataType = Values.DataKind.Primary
-        ElseIf GetRadioButton2().Checked Then
+        ElseIf RadioButton2.Checked Then
             myInfo.DataType = Values.DataKind.Secondary
-        ElseIf GetRadioButton1().Checked Then
+        ElseIf RadioButton1.Checked Then
             myInfo.DataType = Values.DataKind.Tertiary
         End If
         Dim isSameDataType As Boolean
@@ -50,7 +50,7 @@ Partial Public NotInheritable Class DataTypeFormatFrm
 
     Public Function AddDecimalPart() As String
         Dim nDigits As Integer
-        nDigits = CInt(GetSpinBox1().Value)
+        nDigits = CInt(SpinBox1.Value)
         If nDigits > 0 Then
             ' For example, 2 digits gives ".00"; zero or negative gives "".
             Return "." + StrDup(nDigits, "0")
@@ -78,12 +78,12 @@ Partial Public NotInheritable Class DataTypeFormatFrm
     End Function
     Public Sub AddNegativePart(ByRef F As String)
         ' Radio 4 leaves F unchanged.
-        If GetRadioButton4().Checked Then
-        ElseIf GetRadioButton5().Checked Then
+        If RadioButton4.Checked Then
+        ElseIf RadioButton5.Checked Then
             F = F + "(" + F + ")"
-        ElseIf GetRadioButton9().Checked Then
+        ElseIf RadioButton9.Checked Then
             F = F + "-" + F
-        ElseIf GetRadioButton8().Checked Then
+        ElseIf RadioButton8.Checked Then
             F = F + "[Red](" + F + ")"
         End If
     End Sub
@@ -91,7 +91,7 @@ Partial Public NotInheritable Class DataTypeFormatFrm
     Public Sub AddCurrencySym(ByRef F As String)
         Dim Curr As String
         Dim Space As String
-        Curr = CStr(GetComboBox1().SelectedItem)
+        Curr = CStr(ComboBox1.SelectedItem)
         Space = " "
         ' Choosing "Other" drops both symbol and space, so F stays unchanged.
         If Curr = RENLEVOGlobals.StringTable(eStatStrs.IDS_OTHER) Then
@@ -99,14 +99,14 @@ Partial Public NotInheritable Class DataTypeFormatFrm
             Space = ""
         End If
         ' Radio 7 puts the symbol first, otherwise last; CheckBox2 adds the space between.
-        If GetRadioButton7().Checked Then
-            If GetCheckBox2().Checked Then
+        If RadioButton7.Checked Then
+            If CheckBox2.Checked Then
                 F = Curr + Space + F
             Else
                 F = Curr + F
             End If
         Else
-            If GetCheckBox2().Checked Then
+            If CheckBox2.Checked Then
                 F = F + Space + Curr
             Else
                 F = F + Curr
@@ -116,7 +116,7 @@ Partial Public NotInheritable Class DataTypeFormatFrm
     End Sub
 
     Public Sub AddPercentSym(ByRef F As String)
-        If GetCheckBox3().Checked Then
+        If CheckBox3.Checked Then
             F = F + "%"
         Else
             F = F + ChrW(&HA67A)
@@ -124,7 +124,7 @@ Partial Public NotInheritable Class DataTypeFormatFrm
     End Sub
 
     Public Sub AddExponentE(ByRef F As String)
-        If GetCheckBox4().Checked Then
+        If CheckBox4.Checked Then
             F = F + "E+"
         Else
             F = F + "E"

@@ -808,9 +808,49 @@ Partial Class DataTypeFormatFrm
         Me.panelNc1.PerformLayout()
         Me.panelTitle.ResumeLayout(False)
         Me.panelTitle.PerformLayout()
+        '
+        '
         Me.ResumeLayout(False)
 
     End Sub
 
+
+    Friend WithEvents RadioButton3 As RenlevoControls.RadioButtonNC
+    Friend WithEvents ListBox2 As RenlevoControls.ListBoxNC
+    Friend WithEvents RadioButton2 As RenlevoControls.RadioButtonNC
+    Friend WithEvents RadioButton1 As RenlevoControls.RadioButtonNC
+    Friend WithEvents Panel2 As RenlevoControls.PanelNC
+    Friend WithEvents CheckBox1 As RenlevoControls.CheckBoxNC
+    Friend WithEvents Panel3 As RenlevoControls.PanelNC
+    Friend WithEvents CheckBox3 As RenlevoControls.CheckBoxNC
+    Friend WithEvents CheckBox4 As RenlevoControls.CheckBoxNC
+    Friend WithEvents Panel4 As RenlevoControls.PanelNC
+    Friend WithEvents Panel5 As RenlevoControls.PanelNC
+    Friend WithEvents Label5 As RenlevoControls.LabelNC
+    Friend WithEvents TextBox1 As RenlevoControls.TextBoxNC
+    Friend WithEvents ListBox1 As RenlevoControls.ListBoxNC
+    Friend WithEvents ComboBox1 As RenlevoControls.ComboBoxNC
+    Friend WithEvents Label11 As RenlevoControls.LabelNC
+    Friend WithEvents Label12 As RenlevoControls.LabelNC
+    Friend WithEvents Label9 As RenlevoControls.LabelNC
+    Friend WithEvents Label6 As RenlevoControls.LabelNC
+    Friend WithEvents Label10 As RenlevoControls.LabelNC
+    Friend WithEvents Label7 As RenlevoControls.LabelNC
+    Friend WithEvents RadioButton4 As RenlevoControls.RadioButtonNC
+    Friend WithEvents RadioButton5 As RenlevoControls.RadioButtonNC
+    Friend WithEvents RadioButton9 As RenlevoControls.RadioButtonNC
+    Friend WithEvents RadioButton8 As RenlevoControls.RadioButtonNC
+    Friend WithEvents SpinBox1 As RenlevoControls.SpinBoxNC
+    Friend WithEvents RadioButton7 As RenlevoControls.RadioButtonNC
+    Friend WithEvents CheckBox2 As RenlevoControls.CheckBoxNC
+    Friend WithEvents Label8 As RenlevoControls.LabelNC
+    Friend WithEvents Label13 As RenlevoControls.LabelNC
+    Friend WithEvents optionsPanel As RenlevoControls.PanelNC
+    Friend WithEvents Label3 As RenlevoControls.LabelNC
+    Friend WithEvents Label2 As RenlevoControls.LabelNC
+    Friend WithEvents RadioButton6 As RenlevoControls.RadioButtonNC
+    Friend WithEvents Label4 As RenlevoControls.LabelNC
+    Friend WithEvents Label1 As RenlevoControls.LabelNC
+    Friend WithEvents ToolTip1 As RenlevoControls.ToolTipNC
 End Class
 End Namespace
