@@ -7,6 +7,9 @@ Partial Friend NotInheritable Class ExportForm
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.QuaternaryRadioButton = New RenlevoControls.RadioButtonNC()
+        Me.MissingIndicator = New RenlevoControls.ComboBoxNC()
+        Me.TextBetween = New RenlevoControls.ComboBoxNC()
         Me.FormBackPanel = New RenlevoControls.PanelFormBack()
         Me.BlueBorderPanel = New RenlevoControls.PanelBlueBorder()
         Me.TopLabelPanel = New RenlevoControls.PanelLabelTop()
@@ -548,6 +551,23 @@ Partial Friend NotInheritable Class ExportForm
         Me.ButtonPanel.ResumeLayout(False)
         Me.ButtonPanel.PerformLayout()
         Me.MainPanel.ResumeLayout(False)
+        '
+        'QuaternaryRadioButton
+        '
+        Me.QuaternaryRadioButton.Name = "QuaternaryRadioButton"
+        Me.Controls.Add(Me.QuaternaryRadioButton)
+        '
+        'MissingIndicator
+        '
+        Me.MissingIndicator.Name = "MissingIndicator"
+        Me.Controls.Add(Me.MissingIndicator)
+        '
+        'TextBetween
+        '
+        Me.TextBetween.Name = "TextBetween"
+        Me.Controls.Add(Me.TextBetween)
+        '
+        '
         Me.ResumeLayout(False)
 
     End Sub
