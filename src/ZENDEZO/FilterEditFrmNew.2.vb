@@ -35,7 +35,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
         Dim SingleCondition As String
         ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.CenterOnOwner, owner, Me)
         Me.Text = StringTable.ReadString(396438)
-        GetStatusLabel.Text = StringTable.ReadString(396501)
+        StatusLabel.Text = StringTable.ReadString(396501)
         HintLabel.Text = StringTable.ReadString(396552)
         FirstRadioButton.Text = StringTable.ReadString(396591)
         SecondRadioButton.Text = StringTable.ReadString(396650)
@@ -46,9 +46,9 @@ Partial Public NotInheritable Class FilterEditFrmNew
         StatusLabel.Text = StringTable.ReadString(396721)
         OptionsListBox.Tag = 654
         _selectedItem = StringTable.ReadString(396794)
-        GetHeadingUnderline.LabelText = StringTable.ReadString(396837)
-        GetLabel4.Text = StringTable.ReadString(396894)
-        GetButton16.Visible = False
+        HeadingUnderline.LabelText = StringTable.ReadString(396837)
+        Label4.Text = StringTable.ReadString(396894)
+        Button16.Visible = False
 
         _isValidated = False
 
@@ -73,22 +73,22 @@ Partial Public NotInheritable Class FilterEditFrmNew
         Dim SingleCondition As String
         ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.CenterOnOwner, owner, Me)
         Me.Text = StringTable.ReadString(396993)
-        GetStatusLabel.Text = StringTable.ReadString(397040) + ChartHelpers.TruncateToDefaultLength(GlobalSettings.ColumnNames(variableIndex), 40)
+        StatusLabel.Text = StringTable.ReadString(397040) + ChartHelpers.TruncateToDefaultLength(GlobalSettings.ColumnNames(variableIndex), 40)
         StatusLabel.Text = StringTable.ReadString(397083)
         OptionsListBox.Tag = 721
         ApplyButton.Tag = 746
-        GetButton14.Tag = 746
-        GetSaveButton.Tag = 747
-        GetButton15.Tag = 747
+        Button14.Tag = 746
+        SaveButton.Tag = 747
+        Button15.Tag = 747
         _selectedItem = StringTable.ReadString(397138)
-        GetHeadingUnderline.LabelText = StringTable.ReadString(397175)
-        GetLabel4.Text = StringTable.ReadString(397214)
-        GetButton16.Visible = False
-        GetCloseButton.Visible = False
-        GetButton13.Visible = False
-        GetMainMenu.Visible = False
+        HeadingUnderline.LabelText = StringTable.ReadString(397175)
+        Label4.Text = StringTable.ReadString(397214)
+        Button16.Visible = False
+        CloseButton.Visible = False
+        Button13.Visible = False
+        MainMenu.Visible = False
         ResultPanel.Visible = False
-        GetPanel2.Height = 5
+        Panel2.Height = 5
         ' The hint label and radio buttons are hidden in this mode, so the controls below move up
         ' by the gap between the status and hint rows to close the space.
         TopDiff = StatusLabel.Top - HintLabel.Top
@@ -98,9 +98,9 @@ Partial Public NotInheritable Class FilterEditFrmNew
         StatusLabel.Top -= TopDiff
         OptionsListBox.Top -= TopDiff
         ApplyButton.Top -= TopDiff
-        GetSaveButton.Top -= TopDiff
+        SaveButton.Top -= TopDiff
         ResetButton.Top -= TopDiff
-        GetContentPanel.Top -= TopDiff
+        ContentPanel.Top -= TopDiff
         _isValidated = True
         _variableCount = variableIndex
         FilterEvaluator.ParseVariableFilter(condition, GlobalSettings.ColumnNames(variableIndex), _filterType)
@@ -135,20 +135,20 @@ Partial Public NotInheritable Class FilterEditFrmNew
         ' RefreshConditionList makes in code.
         _isEditing = False
 
-        GetActionButton.Image = ImageFactory.ScaleImage(GetActionButton.Image, 0.7, True)
-        GetApplyButton.Image = GetActionButton.Image
+        ActionButton.Image = ImageFactory.ScaleImage(ActionButton.Image, 0.7, True)
+        ApplyButton.Image = ActionButton.Image
 
         If GlobalSettings.CurrentUserInfo.IsRENLEVOForm Then
             ImageFactory.PromptThemeForm(Me, False)
             MainSplitContainer.SplitterDistance = ImageFactory.PromptResizeSplitLocations(MainSplitContainer.SplitterDistance)
             HighlightButton.Image = ImageFactory.ScaleImage(HighlightButton.Image, 1, True)
             BtnVideo.Image = ImageFactory.ScaleImage(BtnVideo.Image, 1, True)
-            GetCancelButton.Image = ImageFactory.ScaleImage(GetCancelButton.Image, 1, True)
-            GetOkButton.Image = ImageFactory.ScaleImage(GetOkButton.Image, 1, True)
-            GetActionButton.Height = GetValueComboBox.Height + 2
-            GetApplyButton.Height = GetActionButton.Height
-            GetActionButton.Width = GetActionButton.Height
-            GetApplyButton.Width = GetActionButton.Width
+            CancelButton.Image = ImageFactory.ScaleImage(CancelButton.Image, 1, True)
+            OkButton.Image = ImageFactory.ScaleImage(OkButton.Image, 1, True)
+            ActionButton.Height = ValueComboBox.Height + 2
+            ApplyButton.Height = ActionButton.Height
+            ActionButton.Width = ActionButton.Height
+            ApplyButton.Width = ActionButton.Width
         End If
 
         RefreshConditionList()
@@ -243,7 +243,7 @@ TryAgain:
         If Not _isEditing Then
             For Each Page In MainTabControl.Controls
                 For Each Ctrl In Page.Controls
-                    GetContentPanel.Controls.Add(Ctrl)
+                    ContentPanel.Controls.Add(Ctrl)
                 Next
             Next
         End If

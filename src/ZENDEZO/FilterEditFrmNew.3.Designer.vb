@@ -30,13 +30,9 @@ Partial NotInheritable Class FilterEditFrmNew
     Friend WithEvents _advancedFilterTextBox As System.Windows.Forms.RichTextBox
     Friend WithEvents _functionButton As RenlevoControls.ButtonNC
     Friend WithEvents _curvedPanel3 As RenlevoControls.PanelCurvedNC
-    Friend WithEvents _label2 As RenlevoControls.LabelNC
     Friend WithEvents _variablesListBox As RenlevoControls.ListBoxNC
     Friend WithEvents _sortedCheckBox As RenlevoControls.CheckBoxNC
-    Friend WithEvents _label1 As RenlevoControls.LabelNC
     Friend WithEvents _insertVariableButton As RenlevoControls.ButtonNC
-    Friend WithEvents _clearButton As RenlevoControls.ButtonNC
-    Friend WithEvents _resetButton As RenlevoControls.ButtonNC
     Friend WithEvents _curvedPanel1 As RenlevoControls.PanelCurvedNC
     Friend WithEvents _parenthButton As RenlevoControls.ButtonNC
     Friend WithEvents _quotesButton As RenlevoControls.ButtonNC

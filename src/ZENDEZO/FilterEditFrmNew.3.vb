@@ -19,7 +19,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
         ' The handler dispatches on control name, so these buttons need distinct names.
         ClickedButton = CStr(sender.Name)
         Select Case ClickedButton
-            Case (ApplyButton).Name, (GetButton14).Name
+            Case (ApplyButton).Name, (Button14).Name
                 If _isValidated Then
                     FilterEvaluator.AddCondition(_filterType, AppEnums.ConditionKind.Equals,
                                                  GlobalSettings.ColumnNames(_variableCount))
@@ -34,7 +34,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
                                                  GlobalSettings.ColumnNames(VarNum))
                 End If
 
-            Case (GetSaveButton).Name, (GetButton15).Name
+            Case (SaveButton).Name, (Button15).Name
                 If _isValidated Then
                     FilterEvaluator.AddCondition(_filterType, AppEnums.ConditionKind.Range,
                                                  GlobalSettings.ColumnNames(_variableCount))
@@ -48,7 +48,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
                                                  GlobalSettings.ColumnNames(VarNum))
                 End If
 
-            Case (GetCloseButton).Name, (GetButton13).Name
+            Case (CloseButton).Name, (Button13).Name
                 ' With a validated variable, no List condition is added.
                 If _isValidated Then
                     Exit Sub
@@ -77,14 +77,14 @@ Partial Public NotInheritable Class FilterEditFrmNew
         Select Case ClickedButton
             Case (ApplyButton).Name
                 Dim aTemp = CheckedItemsList.Focus()
-            Case (GetSaveButton).Name
-                Dim aTemp = GetValueComboBox.Focus()
-            Case (GetCloseButton).Name
-                Dim aTemp = GetNotesBox.Focus()
+            Case (SaveButton).Name
+                Dim aTemp = ValueComboBox.Focus()
+            Case (CloseButton).Name
+                Dim aTemp = NotesBox.Focus()
         End Select
     End Sub
     Private Sub TriggerSelectClick(ByVal sender As Object, ByVal e As System.EventArgs)
-        Me.GetMenuItem2.PerformClick()
+        Me.MenuItem2.PerformClick()
     End Sub
 
 #End Region
@@ -157,18 +157,18 @@ Partial Public NotInheritable Class FilterEditFrmNew
                     ' SelectedIndex is cast straight to RangeOperator, so the combo items must be
                     ' in enum order.
                     .RangeLogic1 =
-                        CType((Me.GetFilterComboBox).SelectedIndex,
+                        CType((Me.FilterComboBox).SelectedIndex,
                               AppEnums.RangeOperator)
-                    .RangeValue1 = (Me.GetValueComboBox).Text
+                    .RangeValue1 = (Me.ValueComboBox).Text
                     .RangeLogic2 =
-                        CType((Me.GetSortComboBox).SelectedIndex,
+                        CType((Me.SortComboBox).SelectedIndex,
                               AppEnums.RangeOperator)
-                    .RangeValue2 = (Me.GetNameComboBox).Text
+                    .RangeValue2 = (Me.NameComboBox).Text
 
-                    If (Me.GetOptionRadioButton).Checked Then
+                    If (Me.OptionRadioButton).Checked Then
                         .RangeCombineType = AppEnums.CombineType.[And]
 
-                    ElseIf (Me.GetSecondRadioButton).Checked Then
+                    ElseIf (Me.SecondRadioButton).Checked Then
                         .RangeCombineType = AppEnums.CombineType.[Or]
                     Else
                         ' With neither radio checked, the combine type is stored as Custom.
@@ -187,7 +187,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
 
                 Case AppEnums.ConditionKind.List
                     ' Trimmed, so text that is only whitespace leaves the condition incomplete.
-                    .AdvancedString = Trim((GetNotesBox).Text)
+                    .AdvancedString = Trim((NotesBox).Text)
 
                     If .AdvancedString = "" Then
                         .ConditionComplete = False
@@ -227,60 +227,60 @@ Partial Public NotInheritable Class FilterEditFrmNew
             ' Panels are hidden only when the kind differs from the last one loaded; the matching
             ' panel is shown below.
             If .ConditionType <> _filterOptions Then
-                GetFooterPanel.Visible = False
-                GetSidePanel.Visible = False
-                GetPanel1.Visible = False
-                GetPanel3.Visible = False
+                FooterPanel.Visible = False
+                SidePanel.Visible = False
+                Panel1.Visible = False
+                Panel3.Visible = False
             End If
             Select Case .ConditionType
                 Case AppEnums.ConditionKind.Equals
-                    GetHeaderUnderline.LabelText = ChartHelpers.TruncateToDefaultLength(.VarName, 20) & " " & "is"
-                    GetHintLabel.Text = _selectedItem & ChartHelpers.TruncateToDefaultLength(.VarName, 20) & " " & "is in list"
+                    HeaderUnderline.LabelText = ChartHelpers.TruncateToDefaultLength(.VarName, 20) & " " & "is"
+                    HintLabel.Text = _selectedItem & ChartHelpers.TruncateToDefaultLength(.VarName, 20) & " " & "is in list"
                     ' The radios are placed after the hint label with a scaled 6-pixel gap, after
                     ' its text changes.
-                    Me.ThirdRadioButton.Left = Me.GetHintLabel.Right + ImageFactory.ScaleValue(6)
+                    Me.ThirdRadioButton.Left = Me.HintLabel.Right + ImageFactory.ScaleValue(6)
                     Me.FourthRadioButton.Left = Me.ThirdRadioButton.Right + ImageFactory.ScaleValue(6)
                     ' Defaults are reset only outside range mode.
                     If Not _isRangeMode Then
                         Me.InitializeDefaults()
                     End If
                     Me.LoadFilterValues(_filterType.Conditions(_activeConditionIndex))
-                    GetFooterPanel.Visible = True
+                    FooterPanel.Visible = True
                     Me.ThirdRadioButton.Checked = (.ListLogic = AppEnums.RangeOperator.LessThan)
                     Me.FourthRadioButton.Checked = (.ListLogic = AppEnums.RangeOperator.EqualTo)
                 Case AppEnums.ConditionKind.Range
-                    GetFooterUnderline.LabelText = ChartHelpers.TruncateToDefaultLength(.VarName, 20) & " " & "is"
-                    GetDescriptionLabel.Text = _selectedItem & ChartHelpers.TruncateToDefaultLength(.VarName, 20) & " " & "is in range"
-                    Me.GetFilterComboBox.SelectedIndex = CInt(.RangeLogic1)
-                    Me.GetValueComboBox.Text = .RangeValue1
-                    Me.GetSortComboBox.SelectedIndex = CInt(.RangeLogic2)
-                    Me.GetNameComboBox.Text = .RangeValue2
+                    FooterUnderline.LabelText = ChartHelpers.TruncateToDefaultLength(.VarName, 20) & " " & "is"
+                    DescriptionLabel.Text = _selectedItem & ChartHelpers.TruncateToDefaultLength(.VarName, 20) & " " & "is in range"
+                    Me.FilterComboBox.SelectedIndex = CInt(.RangeLogic1)
+                    Me.ValueComboBox.Text = .RangeValue1
+                    Me.SortComboBox.SelectedIndex = CInt(.RangeLogic2)
+                    Me.NameComboBox.Text = .RangeValue2
                     Select Case .RangeCombineType
                         Case AppEnums.CombineType.[And]
-                            Me.GetOptionRadioButton.Checked = True
-                            Me.GetSecondRadioButton.Checked = False
+                            Me.OptionRadioButton.Checked = True
+                            Me.SecondRadioButton.Checked = False
                         Case AppEnums.CombineType.[Or]
-                            Me.GetOptionRadioButton.Checked = False
-                            Me.GetSecondRadioButton.Checked = True
+                            Me.OptionRadioButton.Checked = False
+                            Me.SecondRadioButton.Checked = True
                         ' Custom has no radio of its own and is shown as And, so a later save
                         ' stores And.
                         Case AppEnums.CombineType.Custom
-                            Me.GetOptionRadioButton.Checked = True
-                            Me.GetSecondRadioButton.Checked = False
+                            Me.OptionRadioButton.Checked = True
+                            Me.SecondRadioButton.Checked = False
                     End Select
 
                     Me.LoadFilterValues(_filterType.Conditions(_activeConditionIndex))
-                    GetSidePanel.Visible = True
+                    SidePanel.Visible = True
 
                 Case AppEnums.ConditionKind.List
                     If Not _isNotesChanged Then
                         InitializeFilters()
                     End If
                     Me.TitleLabel.Text = _selectedItem & " " & "is"
-                    Me.GetNotesBox.Text = .AdvancedString
+                    Me.NotesBox.Text = .AdvancedString
                     ' Keeps the text as loaded, separate from what the user types afterwards.
                     Me._originalFilterText = .AdvancedString
-                    GetPanel1.Visible = True
+                    Panel1.Visible = True
             End Select
             ' Remembered so the next load can tell whether the kind changed.
             _filterOptions = .ConditionType
@@ -295,26 +295,26 @@ Partial Public NotInheritable Class FilterEditFrmNew
             ' condition exists.
             If _isValidated Then
                 ApplyButton.Enabled = False
-                GetButton14.Enabled = False
-                GetSaveButton.Enabled = False
-                GetButton15.Enabled = False
+                Button14.Enabled = False
+                SaveButton.Enabled = False
+                Button15.Enabled = False
             End If
         Else
             ResetButton.Enabled = False
             If _isValidated Then
                 ApplyButton.Enabled = True
-                GetButton14.Enabled = True
-                GetSaveButton.Enabled = True
-                GetButton15.Enabled = True
+                Button14.Enabled = True
+                SaveButton.Enabled = True
+                Button15.Enabled = True
             End If
             ' With no conditions, the value list is cleared, the index resets to 0 and only
-            ' GetPanel3 is shown.
+            ' Panel3 is shown.
             CheckedItemsList.Items.Clear()
             _activeConditionIndex = 0
-            GetFooterPanel.Visible = False
-            GetSidePanel.Visible = False
-            GetPanel1.Visible = False
-            GetPanel3.Visible = True
+            FooterPanel.Visible = False
+            SidePanel.Visible = False
+            Panel1.Visible = False
+            Panel3.Visible = True
         End If
     End Sub
 
@@ -367,7 +367,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
         ' Ignored outside editing, so changes made while loading have no effect.
         If _isEditing Then
             Dim TempLB As ListBox = CheckedItemsList
-            Call ChartHelpers.SetMultiColumnCount(TempLB, CInt(GetSpinBox2.Value))
+            Call ChartHelpers.SetMultiColumnCount(TempLB, CInt(SpinBox2.Value))
             Call CheckedItemsList(CType(TempLB, CheckedListBox))
         End If
     End Sub
@@ -383,13 +383,13 @@ Partial Public NotInheritable Class FilterEditFrmNew
     End Sub
     Private Sub EditRangeValue1(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Passing the Text property ByRef makes VB copy the edited value back into the combo box.
-        Me.EditTransformedText(Me.GetValueComboBox.Text)
-        Dim DTmp = Me.GetValueComboBox.Focus
+        Me.EditTransformedText(Me.ValueComboBox.Text)
+        Dim DTmp = Me.ValueComboBox.Focus
     End Sub
 
     Private Sub EditRangeValue2(ByVal sender As Object, ByVal e As System.EventArgs)
-        Me.EditTransformedText(Me.GetNameComboBox.Text)
-        Dim DTmp = Me.GetNameComboBox.Focus
+        Me.EditTransformedText(Me.NameComboBox.Text)
+        Dim DTmp = Me.NameComboBox.Focus
     End Sub
 
     ''' <summary>

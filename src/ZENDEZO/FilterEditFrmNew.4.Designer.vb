@@ -17,15 +17,12 @@ Partial Class FilterEditFrmNew
     Friend WithEvents _powerButton As ButtonNC
 
     Friend WithEvents _advancedConditionPanel As PanelNC
-    Friend WithEvents _label4 As LabelNC
 
     Friend WithEvents _varColsSpinBox As SpinBoxNC
 
-    Friend WithEvents _label6 As LabelNC
 
     Friend WithEvents _listColsSpinBox As SpinBoxNC
 
-    Friend WithEvents _label7 As LabelNC
 
     Friend WithEvents _panel112 As PanelNC
 
@@ -35,14 +32,11 @@ Partial Class FilterEditFrmNew
     Private WithEvents _fileSaveMenu As ToolStripMenuItem
     Private WithEvents _helpMenu As ToolStripMenuItem
     Private WithEvents _helpFilterMenu As ToolStripMenuItem
-    Friend WithEvents _tabPage4 As System.Windows.Forms.TabPage
     Friend WithEvents _noConditionsPanel As PanelNC
-    Friend WithEvents _label5 As LabelNC
     Friend WithEvents _noConditionsHeading As HeadingUnderline
     Friend WithEvents _label12 As LabelNC
     Friend WithEvents _label11 As LabelNC
     Friend WithEvents _label10 As LabelNC
-    Friend WithEvents _label8 As LabelNC
     Friend WithEvents _label14 As LabelNC
     Friend WithEvents _newAdvancedConditionButton2 As ButtonNC
     Friend WithEvents _newListConditionButton2 As ButtonNC

@@ -12,11 +12,11 @@ Partial Public NotInheritable Class FilterEditFrmNew
   ''' </summary>
   Private Sub InitializeDefaults()
 
-    GetSpinBox2().Value = 4
+    SpinBox2.Value = 4
 
     '' open values 
     Dim valuesList As ListBox = CheckedItemsList()
-    ChartHelpers.SetMultiColumnCount(valuesList, CInt(GetSpinBox2().Value))
+    ChartHelpers.SetMultiColumnCount(valuesList, CInt(SpinBox2.Value))
 
     CheckedItemsList(CType(valuesList, CheckedListBox))
     _isRangeMode = True
@@ -89,12 +89,12 @@ Partial Public NotInheritable Class FilterEditFrmNew
       _currentValueKind = dataSource
 
       '' hide the title label
-      GetTitleLabel().Visible = False
+      TitleLabel.Visible = False
 
       '' clear lists
       CheckedItemsList().Items.Clear()
-      GetValueComboBox().Items.Clear()
-      GetNameComboBox().Items.Clear()
+      ValueComboBox.Items.Clear()
+      NameComboBox.Items.Clear()
 
       Select Case dataSource
         Case Values.DataKind.Primary, Values.DataKind.Tertiary
@@ -171,8 +171,8 @@ Partial Public NotInheritable Class FilterEditFrmNew
             '' load values
             For j = 1 To idx
               '' load lstValues and Filter values
-              GetValueComboBox().Items.Add(FormatValue(CStr(aux(j))))
-              GetNameComboBox().Items.Add(FormatValue(CStr(aux(j))))
+              ValueComboBox.Items.Add(FormatValue(CStr(aux(j))))
+              NameComboBox.Items.Add(FormatValue(CStr(aux(j))))
             Next j
 
             ' Range conditions stop here. The checked list and the empty entry are never filled
@@ -293,7 +293,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
                 ' also get the marker suffix, and the title label is shown.
                 If itemRepeated(i) Then Exit For
                 '' mark values that are not in the data
-                GetTitleLabel().Visible = True
+                TitleLabel.Visible = True
                 ' BuildListValues strips this suffix before saving. It compares only the last
                 ' character, so the marker must stay one character long.
                 CheckedItemsList().Items(j - 1) = CheckedItemsList().Items(j - 1) & StringTable.ReadString(195739)
@@ -355,8 +355,8 @@ Partial Public NotInheritable Class FilterEditFrmNew
             '' load values
             For j = 1 To charAuxIdx
               ''' load lstValues and Filter values
-              GetValueComboBox().Items.Add(FormatValue(auxStr(j)))
-              GetNameComboBox().Items.Add(FormatValue(auxStr(j)))
+              ValueComboBox.Items.Add(FormatValue(auxStr(j)))
+              NameComboBox.Items.Add(FormatValue(auxStr(j)))
             Next
             Exit Sub
           End If
@@ -454,7 +454,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
                 ' also get the marker suffix, and the title label is shown.
                 If itemRepeated(i) Then Exit For
                 '' mark values that are not in the data
-                GetTitleLabel().Visible = True
+                TitleLabel.Visible = True
                 CheckedItemsList().Items(j - 1) = CheckedItemsList().Items(j - 1) & StringTable.ReadString(195739)
                 Exit For
               End If

@@ -7,9 +7,9 @@ Partial Public Class FilterEditFrmNew
     Private Sub OnFilterButtonClick(ByVal d As System.Object, ByVal e As System.EventArgs)
         ' Buttons are matched by Name, so each needs a distinct Name. The first match wins.
         Select Case CType(d, Button).Name
-            Case GetOkButton().Name
+            Case OkButton.Name
                 ' This needs a selected item. If SelectedItem is Nothing, ToString throws.
-                InsertTemplate(0, GetItemListBox().SelectedItem.ToString)
+                InsertTemplate(0, ItemListBox.SelectedItem.ToString)
             Case AddButton().Name
                 InsertTemplate(1)
             Case SearchButton().Name
@@ -18,17 +18,17 @@ Partial Public Class FilterEditFrmNew
                 InsertTemplate(3)
             Case EditButton().Name
                 InsertTemplate(4)
-            Case GetExtraButton().Name
+            Case ExtraButton.Name
                 InsertTemplate(5)
-            Case GetPreviewButton().Name
+            Case PreviewButton.Name
                 InsertTemplate(6)
-            Case GetCancelButton().Name
+            Case CancelButton.Name
                 InsertTemplate(7)
-            Case GetButton10().Name
+            Case Button10.Name
                 InsertTemplate(8)
-            Case GetButton7().Name
+            Case Button7.Name
                 InsertTemplate(9)
-            Case GetButton9().Name
+            Case Button9.Name
                 InsertTemplate(10)
             Case Else
                 ' Any other button wired here inserts its own caption.
@@ -38,78 +38,78 @@ Partial Public Class FilterEditFrmNew
 
     Private Sub OnTriggerButtonClick(d As Object, e As EventArgs)
         ' This routes through the OK button so the insertion goes through the same path.
-        GetOkButton().PerformClick()
+        OkButton.PerformClick()
     End Sub
     Private Sub OnFilterCheckedChanged(d As Object, e As EventArgs)
         If _isEditing Then
-            Dim g As ListBox = GetItemListBox()
-            ChartHelpers.RefillListPreservingSelection(g, _listValues, _variableNames, GetEnableCheckBox().Checked)
+            Dim g As ListBox = ItemListBox
+            ChartHelpers.RefillListPreservingSelection(g, _listValues, _variableNames, EnableCheckBox.Checked)
             ' The cast throws unless the list box is a ListBoxNC.
-            SetItemListBox(CType(g, RenlevoControls.ListBoxNC))
+            ItemListBox = CType(g, RenlevoControls.ListBoxNC)
         End If
     End Sub
     Private Sub OnResetTextClick(d As Object, e As EventArgs)
-        GetNotesBox().Text = _originalFilterText
-        Dim s As Boolean = GetNotesBox().Focus
+        NotesBox.Text = _originalFilterText
+        Dim s As Boolean = NotesBox.Focus
     End Sub
     Private Sub OnClearTextClick(d As Object, e As EventArgs)
-        GetNotesBox().Clear()
-        Dim s As Boolean = GetNotesBox().Focus
+        NotesBox.Clear()
+        Dim s As Boolean = NotesBox.Focus
     End Sub
     Private Sub OnNumericValueChanged(d As Object, e As EventArgs)
         If _isEditing Then
-            Dim g As ListBox = GetItemListBox()
-            ChartHelpers.SetMultiColumnCount(g, CInt(GetSpinBox1().Value))
-            SetItemListBox(CType(g, RenlevoControls.ListBoxNC))
+            Dim g As ListBox = ItemListBox
+            ChartHelpers.SetMultiColumnCount(g, CInt(SpinBox1.Value))
+            ItemListBox = CType(g, RenlevoControls.ListBoxNC)
         End If
     End Sub
     Private Sub InitializeFilters()
 
         ' The column count below is read from the spin box, so its value is set first.
-        GetSpinBox1().Value = 5
-        Dim d As ListBox = GetItemListBox()
-        ChartHelpers.SetMultiColumnCount(d, CInt(GetSpinBox1().Value))
-        SetItemListBox(CType(d, RenlevoControls.ListBoxNC))
+        SpinBox1.Value = 5
+        Dim d As ListBox = ItemListBox
+        ChartHelpers.SetMultiColumnCount(d, CInt(SpinBox1.Value))
+        ItemListBox = CType(d, RenlevoControls.ListBoxNC)
 
-        GetItemListBox().Items.Clear()
+        ItemListBox.Items.Clear()
         ProcDataHelpers.BuildValueLabels(_listValues, _variableNames, True, AppEnums.SettingKey.Zero)
 
-        GetEnableCheckBox().Checked = GlobalSettings.UseThousandSeparator
+        EnableCheckBox.Checked = GlobalSettings.UseThousandSeparator
 
         If GlobalSettings.UseThousandSeparator Then
-            d = GetItemListBox()
+            d = ItemListBox
             ChartHelpers.AddItemsToListBox(d, _variableNames, 1, GlobalSettings.FirstRowIndex)
-            SetItemListBox(CType(d, RenlevoControls.ListBoxNC))
+            ItemListBox = CType(d, RenlevoControls.ListBoxNC)
         Else
-            d = GetItemListBox()
+            d = ItemListBox
             ChartHelpers.AddItemsToListBox(d, _listValues, 1, GlobalSettings.FirstRowIndex)
-            SetItemListBox(CType(d, RenlevoControls.ListBoxNC))
+            ItemListBox = CType(d, RenlevoControls.ListBoxNC)
         End If
         ' Selecting the first item gives the OK button something to insert. It throws if the list
         ' is empty.
-        GetItemListBox().SelectedIndex = 0
+        ItemListBox.SelectedIndex = 0
         _isNotesChanged = True
     End Sub
 
     Private Sub PasteSelectedItem()
         Dim P As Integer
         Dim cTemp, cVar As String
-        P = GetNotesBox().SelectionStart
-        cTemp = CStr(GetItemListBox().SelectedItem)
+        P = NotesBox.SelectionStart
+        cTemp = CStr(ItemListBox.SelectedItem)
         cVar = Replace(cTemp, StringTable.ReadString(195739), "")
         Dim q As Integer = Len(cVar)
-        GetNotesBox().SelectedText = cVar
+        NotesBox.SelectedText = cVar
         ' This reselects the pasted text. With P=10 and a 3-character name, it selects positions
         ' 10 to 12.
-        GetNotesBox().SelectionStart = P
-        GetNotesBox().SelectionLength = q
-        Dim w As Boolean = GetNotesBox().Focus
+        NotesBox.SelectionStart = P
+        NotesBox.SelectionLength = q
+        Dim w As Boolean = NotesBox.Focus
     End Sub
     'Here generalize functions for variables/functions and parameters
     Private Sub InsertTemplate(k As Integer, Optional ByVal s As String = "")
         Dim beforeTextLen As Integer
         Dim cVar As String
-        With GetNotesBox()
+        With NotesBox
             ' The start is captured before SelectedText is replaced, because the replacement moves
             ' the caret. Each case positions the caret from this value.
             beforeTextLen = .SelectionStart
