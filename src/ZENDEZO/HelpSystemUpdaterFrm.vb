@@ -106,133 +106,14 @@ Partial Public NotInheritable Class HelpSystemUpdaterFrm
     'NOTE: The following procedure is required by the Windows Form Designer
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.Btn_CombineIndexes = New RenlevoControls.ButtonNC()
-        Me.Btn_UpdateChapterIndex = New RenlevoControls.ButtonNC()
-        Me.Btn_UpdateIndex = New RenlevoControls.ButtonNC()
-        Me.PanelLabelTop1 = New RenlevoControls.PanelLabelTop()
-        Me.LabelNC1 = New RenlevoControls.LabelNC()
-        Me.HeadingUnderline1 = New RenlevoControls.HeadingUnderline()
-        Me.LabelNC2 = New RenlevoControls.LabelNC()
-        Me.HeadingUnderline2 = New RenlevoControls.HeadingUnderline()
-        Me.HeadingUnderline3 = New RenlevoControls.HeadingUnderline()
-        Me.LabelNC3 = New RenlevoControls.LabelNC()
-        Me.Btn_SetupHelpFiles = New RenlevoControls.ButtonNC()
-        Me.HeadingUnderline4 = New RenlevoControls.HeadingUnderline()
-        Me.LabelNC4 = New RenlevoControls.LabelNC()
-        Me.LabelNC5 = New RenlevoControls.LabelNC()
-        Me.Btn_CopyPDF = New RenlevoControls.ButtonNC()
-        Me.HeadingUnderline5 = New RenlevoControls.HeadingUnderline()
-        Me.Btn_WebsitePDFCode = New RenlevoControls.ButtonNC()
-        Me.Btn_WebsiteProcCode = New RenlevoControls.ButtonNC()
         Me.CheckButton = New RenlevoControls.ButtonNC()
         Me.NotNowButton = New RenlevoControls.ButtonNC()
         Me.ProceedButton = New RenlevoControls.ButtonNC()
-        Me.TopPanel = New RenlevoControls.PanelLabelTop()
-        Me.TitleLabel = New RenlevoControls.LabelNC()
-        Me.HeaderUnderline = New RenlevoControls.HeadingUnderline()
-        Me.VersionLabel = New RenlevoControls.LabelNC()
-        Me.FooterUnderline = New RenlevoControls.HeadingUnderline()
-        Me.TitleUnderline = New RenlevoControls.HeadingUnderline()
-        Me.StatusLabel = New RenlevoControls.LabelNC()
         Me.InstallButton = New RenlevoControls.ButtonNC()
-        Me.SubtitleUnderline = New RenlevoControls.HeadingUnderline()
-        Me.PathLabel = New RenlevoControls.LabelNC()
-        Me.MessageLabel = New RenlevoControls.LabelNC()
         Me.ReviewButton = New RenlevoControls.ButtonNC()
-        Me.SectionUnderline = New RenlevoControls.HeadingUnderline()
         Me.SkipButton = New RenlevoControls.ButtonNC()
         Me.LaterButton = New RenlevoControls.ButtonNC()
         Me.SuspendLayout()
-        '
-        'Btn_CombineIndexes
-        '
-        Me.Btn_CombineIndexes.Name = "Btn_CombineIndexes"
-        Me.Controls.Add(Me.Btn_CombineIndexes)
-        '
-        'Btn_UpdateChapterIndex
-        '
-        Me.Btn_UpdateChapterIndex.Name = "Btn_UpdateChapterIndex"
-        Me.Controls.Add(Me.Btn_UpdateChapterIndex)
-        '
-        'Btn_UpdateIndex
-        '
-        Me.Btn_UpdateIndex.Name = "Btn_UpdateIndex"
-        Me.Controls.Add(Me.Btn_UpdateIndex)
-        '
-        'PanelLabelTop1
-        '
-        Me.PanelLabelTop1.Name = "PanelLabelTop1"
-        Me.Controls.Add(Me.PanelLabelTop1)
-        '
-        'LabelNC1
-        '
-        Me.LabelNC1.Name = "LabelNC1"
-        Me.Controls.Add(Me.LabelNC1)
-        '
-        'HeadingUnderline1
-        '
-        Me.HeadingUnderline1.Name = "HeadingUnderline1"
-        Me.Controls.Add(Me.HeadingUnderline1)
-        '
-        'LabelNC2
-        '
-        Me.LabelNC2.Name = "LabelNC2"
-        Me.Controls.Add(Me.LabelNC2)
-        '
-        'HeadingUnderline2
-        '
-        Me.HeadingUnderline2.Name = "HeadingUnderline2"
-        Me.Controls.Add(Me.HeadingUnderline2)
-        '
-        'HeadingUnderline3
-        '
-        Me.HeadingUnderline3.Name = "HeadingUnderline3"
-        Me.Controls.Add(Me.HeadingUnderline3)
-        '
-        'LabelNC3
-        '
-        Me.LabelNC3.Name = "LabelNC3"
-        Me.Controls.Add(Me.LabelNC3)
-        '
-        'Btn_SetupHelpFiles
-        '
-        Me.Btn_SetupHelpFiles.Name = "Btn_SetupHelpFiles"
-        Me.Controls.Add(Me.Btn_SetupHelpFiles)
-        '
-        'HeadingUnderline4
-        '
-        Me.HeadingUnderline4.Name = "HeadingUnderline4"
-        Me.Controls.Add(Me.HeadingUnderline4)
-        '
-        'LabelNC4
-        '
-        Me.LabelNC4.Name = "LabelNC4"
-        Me.Controls.Add(Me.LabelNC4)
-        '
-        'LabelNC5
-        '
-        Me.LabelNC5.Name = "LabelNC5"
-        Me.Controls.Add(Me.LabelNC5)
-        '
-        'Btn_CopyPDF
-        '
-        Me.Btn_CopyPDF.Name = "Btn_CopyPDF"
-        Me.Controls.Add(Me.Btn_CopyPDF)
-        '
-        'HeadingUnderline5
-        '
-        Me.HeadingUnderline5.Name = "HeadingUnderline5"
-        Me.Controls.Add(Me.HeadingUnderline5)
-        '
-        'Btn_WebsitePDFCode
-        '
-        Me.Btn_WebsitePDFCode.Name = "Btn_WebsitePDFCode"
-        Me.Controls.Add(Me.Btn_WebsitePDFCode)
-        '
-        'Btn_WebsiteProcCode
-        '
-        Me.Btn_WebsiteProcCode.Name = "Btn_WebsiteProcCode"
-        Me.Controls.Add(Me.Btn_WebsiteProcCode)
         '
         'CheckButton
         '
@@ -249,70 +130,15 @@ Partial Public NotInheritable Class HelpSystemUpdaterFrm
         Me.ProceedButton.Name = "ProceedButton"
         Me.Controls.Add(Me.ProceedButton)
         '
-        'TopPanel
-        '
-        Me.TopPanel.Name = "TopPanel"
-        Me.Controls.Add(Me.TopPanel)
-        '
-        'TitleLabel
-        '
-        Me.TitleLabel.Name = "TitleLabel"
-        Me.Controls.Add(Me.TitleLabel)
-        '
-        'HeaderUnderline
-        '
-        Me.HeaderUnderline.Name = "HeaderUnderline"
-        Me.Controls.Add(Me.HeaderUnderline)
-        '
-        'VersionLabel
-        '
-        Me.VersionLabel.Name = "VersionLabel"
-        Me.Controls.Add(Me.VersionLabel)
-        '
-        'FooterUnderline
-        '
-        Me.FooterUnderline.Name = "FooterUnderline"
-        Me.Controls.Add(Me.FooterUnderline)
-        '
-        'TitleUnderline
-        '
-        Me.TitleUnderline.Name = "TitleUnderline"
-        Me.Controls.Add(Me.TitleUnderline)
-        '
-        'StatusLabel
-        '
-        Me.StatusLabel.Name = "StatusLabel"
-        Me.Controls.Add(Me.StatusLabel)
-        '
         'InstallButton
         '
         Me.InstallButton.Name = "InstallButton"
         Me.Controls.Add(Me.InstallButton)
         '
-        'SubtitleUnderline
-        '
-        Me.SubtitleUnderline.Name = "SubtitleUnderline"
-        Me.Controls.Add(Me.SubtitleUnderline)
-        '
-        'PathLabel
-        '
-        Me.PathLabel.Name = "PathLabel"
-        Me.Controls.Add(Me.PathLabel)
-        '
-        'MessageLabel
-        '
-        Me.MessageLabel.Name = "MessageLabel"
-        Me.Controls.Add(Me.MessageLabel)
-        '
         'ReviewButton
         '
         Me.ReviewButton.Name = "ReviewButton"
         Me.Controls.Add(Me.ReviewButton)
-        '
-        'SectionUnderline
-        '
-        Me.SectionUnderline.Name = "SectionUnderline"
-        Me.Controls.Add(Me.SectionUnderline)
         '
         'SkipButton
         '
