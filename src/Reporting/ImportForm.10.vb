@@ -287,7 +287,7 @@ Partial Friend NotInheritable Class ImportForm
                         _columnNames(i) = SeriesModule.TrimSurroundingChars(buffer)
                         tempText = ""
                     Next
-                    DirectCast(get_ChoiceList(), RenlevoControls.ListBoxNC).SelectionMode = SelectionMode.One
+                    DirectCast(ChoiceList, RenlevoControls.ListBoxNC).SelectionMode = SelectionMode.One
                     itemCount = _pageIndex
                 Else
                     Me.SourceFile.HasTables = False
@@ -305,7 +305,7 @@ Partial Friend NotInheritable Class ImportForm
                         _columnNames(i) = SeriesModule.TrimSurroundingChars(buffer)
                         tempText = ""
                     Next
-                    DirectCast(get_ChoiceList(), RenlevoControls.ListBoxNC).SelectionMode = SelectionMode.MultiExtended
+                    DirectCast(ChoiceList, RenlevoControls.ListBoxNC).SelectionMode = SelectionMode.MultiExtended
                     itemCount = _errorCount
                 Else
                     Me.SourceFile.HasSheets = False
@@ -324,7 +324,7 @@ Partial Friend NotInheritable Class ImportForm
                 If nv > 0 Then
                     TableCount = TableCount + 1
                     TableIndexes(TableCount) = i
-                    DirectCast(get_ChoiceList(), RenlevoControls.ListBoxNC).Items.Add(_columnNames(i - 1))
+                    DirectCast(ChoiceList, RenlevoControls.ListBoxNC).Items.Add(_columnNames(i - 1))
                 End If
             Next
             If TableCount < 1 Then

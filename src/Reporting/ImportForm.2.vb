@@ -942,9 +942,13 @@ Partial Friend NotInheritable Class ImportForm
         Me.ToolbarPanel.ResumeLayout(False)
         Me.ToolbarPanel.PerformLayout()
         Me.ContentPanel2.ResumeLayout(False)
+        '
+        '
         Me.ResumeLayout(False)
 
     End Sub
 
+
+    Friend WithEvents ContentPanel2 As PanelNC
 End Class
 End Namespace

@@ -30,7 +30,6 @@ Partial Friend NotInheritable Class ImportForm
     Friend WithEvents _finishButton As RenlevoControls.ButtonNC
     Friend WithEvents _nextButton As RenlevoControls.ButtonNC
     Friend WithEvents _backButton As RenlevoControls.ButtonNC
-    Friend WithEvents _cancelButton As RenlevoControls.ButtonNC
     Friend WithEvents _buttonsPanel As RenlevoControls.PanelNC
     Friend WithEvents _blueBorderPanel1 As RenlevoControls.PanelBlueBorder
     Friend WithEvents _labelTopPanel1 As RenlevoControls.PanelLabelTop
@@ -46,32 +45,17 @@ Partial Friend NotInheritable Class ImportForm
     Friend WithEvents _varNamesRowBox As RenlevoControls.ComboBoxNC
     Friend WithEvents _textTypeGroup As RenlevoControls.PanelNC
     Friend WithEvents _delimitedRadio As RenlevoControls.RadioButtonNC
-    Friend WithEvents _label8 As RenlevoControls.LabelNC
-    Friend WithEvents _label7 As RenlevoControls.LabelNC
-    Friend WithEvents _label3 As RenlevoControls.LabelNC
-    Friend WithEvents _fixedWidthRadio As RenlevoControls.RadioButtonNC
     Friend WithEvents _dataPreviewGroup As RenlevoControls.PanelHeadingUnderlineTop
     Friend WithEvents _blueBorderPanel3 As RenlevoControls.PanelBlueBorder
-    Friend WithEvents _previewSpread As FarPoint.Win.Spread.FpSpread
-    Friend WithEvents _previewSheet As FarPoint.Win.Spread.SheetView
     Friend WithEvents _panelNc2 As RenlevoControls.PanelNC
-    Friend WithEvents _fixedUpdateButton As RenlevoControls.ButtonNC
-    Friend WithEvents _tablesUpdateButton As RenlevoControls.ButtonNC
-    Friend WithEvents _dataPreviewHeadingLabel As RenlevoControls.LabelNC
     Friend WithEvents _tableLayoutPanel As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents _importInfoGroup As RenlevoControls.PanelNC
     Friend WithEvents _progressGroup As RenlevoControls.PanelNC
-    Friend WithEvents _importProgressLabel As RenlevoControls.LabelNC
-    Friend WithEvents _progressBar As System.Windows.Forms.ProgressBar
     Friend WithEvents _hideNonImportColsCheck As RenlevoControls.CheckBoxNC
     Friend WithEvents _doNotImportButton As RenlevoControls.ButtonNC
     Friend WithEvents _selectAllColsButton As RenlevoControls.ButtonNC
-    Friend WithEvents _importSelectionButton As RenlevoControls.ButtonNC
-    Friend WithEvents _dataPreviewNotesLabel As RenlevoControls.LabelNC
-    Friend WithEvents _dataPreviewHeadingPanel As RenlevoControls.PanelNC
     Friend WithEvents _encodingGroup As RenlevoControls.PanelNC
     Friend WithEvents _encodingCombo As RenlevoControls.ComboBoxNC
-    Friend WithEvents _encodingErrorsLabel As RenlevoControls.LabelNC
     Friend WithEvents _labelNc1 As RenlevoControls.LabelNC
 
 #Region " MAIN FORM VARIABLES USED LOCALLY "
