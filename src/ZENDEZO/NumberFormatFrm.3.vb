@@ -51,20 +51,20 @@ Partial Public NotInheritable Class NumberFormatFrm
         '==================================================
 
         '/// SpreadSheet:
-        GetSpread.Skin = AppHost.ActiveDataFactory.GetActiveForm().CustomSkin.Skin
+        Spread.Skin = AppHost.ActiveDataFactory.GetActiveForm().CustomSkin.Skin
 
         '/// Set SpreadSheet with information:
-        InitializeLabelSheet(GetSpread, GetSheetView)
+        InitializeLabelSheet(Spread, SheetView)
 
         '==================================================
         '/// Set Date Format Sheet with information ///
         '==================================================
 
         '/// SpreadSheet:
-        GetSecondSpread.Skin = AppHost.ActiveDataFactory.GetActiveForm().CustomSkin.Skin
+        SecondSpread.Skin = AppHost.ActiveDataFactory.GetActiveForm().CustomSkin.Skin
 
         '/// Set SpreadSheet with information:
-        InitializeLabelSheet(GetSecondSpread, GetSecondSheetView)
+        InitializeLabelSheet(SecondSpread, SecondSheetView)
 
         '/// Tooltips:
         Call ToolTipHelper.SetupTooltips(ToolTip, Me)
@@ -122,7 +122,7 @@ Partial Public NotInheritable Class NumberFormatFrm
         End Select
 
         '/// Visiblity
-        GetLeftPanel.Visible = False
+        LeftPanel.Visible = False
         ' Every category panel and label is hidden first, then only the ones for the chosen
         ' category are shown. A new category control has to be added both here and in the Select
         ' Case below, or it stays visible after switching.
@@ -131,9 +131,9 @@ Partial Public NotInheritable Class NumberFormatFrm
         NegativeCheckBox.Visible = False
         DecimalCheckBox.Visible = False
         ZeroCheckBox.Visible = False
-        GetRoundCheckBox.Visible = False
+        RoundCheckBox.Visible = False
         FooterPanel.Visible = False
-        GetCommandPanel.Visible = False
+        CommandPanel.Visible = False
         _panelDataNoneNum.Visible = False
         _labelDataNum.Visible = False
         _labelNoneNum.Visible = False
@@ -143,26 +143,26 @@ Partial Public NotInheritable Class NumberFormatFrm
 
             Case Enums._NumFormatCategory.Number
 
-                GetLeftPanel.Visible = True
+                LeftPanel.Visible = True
                 DecimalCheckBox.Visible = True
 
             Case Enums._NumFormatCategory.Currency
 
-                GetLeftPanel.Visible = True
+                LeftPanel.Visible = True
                 DecimalCheckBox.Visible = True
                 FooterPanel.Visible = True
 
             Case Enums._NumFormatCategory.Percentage
 
-                GetLeftPanel.Visible = True
+                LeftPanel.Visible = True
                 DecimalCheckBox.Visible = True
                 NegativeCheckBox.Visible = True
 
             Case Enums._NumFormatCategory.Scientific
 
-                GetLeftPanel.Visible = True
+                LeftPanel.Visible = True
                 ZeroCheckBox.Visible = True
-                GetRoundCheckBox.Visible = True
+                RoundCheckBox.Visible = True
 
             Case Enums._NumFormatCategory.Special
 
@@ -174,7 +174,7 @@ Partial Public NotInheritable Class NumberFormatFrm
 
             Case Enums._NumFormatCategory.CustomLabels
 
-                GetCommandPanel.Visible = True
+                CommandPanel.Visible = True
 
             Case Enums._NumFormatCategory.DataFormat
 
@@ -198,7 +198,7 @@ Partial Public NotInheritable Class NumberFormatFrm
         '/// Skip If form is being setup:
         If _isUpdating = False Then Exit Sub
 
-        FormatSettings.NumCustomDecimals = CInt(GetDecimalSpinBox.Value)
+        FormatSettings.NumCustomDecimals = CInt(DecimalSpinBox.Value)
 
         '/// Set Last Text:
         RefreshFormat(0)
@@ -236,14 +236,14 @@ Partial Public NotInheritable Class NumberFormatFrm
                 Case ScientificRadioButton.Name : FormatSettings.NegParenth = True
                 Case NegativeRadioButton.Name : FormatSettings.CurrencySymAfter = False
                 Case PercentRadioButton.Name : FormatSettings.CurrencySymAfter = True
-                Case GetFractionRadio.Name
+                Case FractionRadio.Name
                     ' With automatic decimals on, the spin box is disabled, so NumCustomDecimals
                     ' keeps its last value.
                     FormatSettings.DecimalsAuto = True
-                    GetDecimalSpinBox.Enabled = False
-                Case GetPercentRadio.Name
+                    DecimalSpinBox.Enabled = False
+                Case PercentRadio.Name
                     FormatSettings.DecimalsAuto = False
-                    GetDecimalSpinBox.Enabled = True
+                    DecimalSpinBox.Enabled = True
 
             End Select
 
@@ -264,7 +264,7 @@ Partial Public NotInheritable Class NumberFormatFrm
             Case NegativeCheckBox.Name : FormatSettings.SpaceBeforePercent = NegativeCheckBox.Checked
             Case DecimalCheckBox.Name : FormatSettings.UseThousandsSep = DecimalCheckBox.Checked
             Case ZeroCheckBox.Name : FormatSettings.LowerCaseE = ZeroCheckBox.Checked
-            Case GetRoundCheckBox.Name : FormatSettings.SpaceBeforeE = GetRoundCheckBox.Checked
+            Case RoundCheckBox.Name : FormatSettings.SpaceBeforeE = RoundCheckBox.Checked
             Case ThousandsCheckBox.Name : FormatSettings.CurrencySymAddSpace = ThousandsCheckBox.Checked
         End Select
 
@@ -278,12 +278,12 @@ Partial Public NotInheritable Class NumberFormatFrm
         '/// Skip If form is being setup:
         If _isUpdating = False Then Exit Sub
 
-        If GetResultListView.SelectedIndices IsNot Nothing Then
+        If ResultListView.SelectedIndices IsNot Nothing Then
             ' Only a single selection is applied. With no selection or several selected items, the
             ' format string and preview are left as they are. The second column holds the format
             ' entry.
-            If GetResultListView.SelectedIndices.Count = 1 Then
-                FormatSettings.SpecialNumFormatString = ParseFormatEntry(CStr(GetResultListView.SelectedItems(0).SubItems(1).Text))
+            If ResultListView.SelectedIndices.Count = 1 Then
+                FormatSettings.SpecialNumFormatString = ParseFormatEntry(CStr(ResultListView.SelectedItems(0).SubItems(1).Text))
                 '/// Set Last Text:
                 RefreshFormat(0)
             End If
@@ -320,8 +320,8 @@ Partial Public NotInheritable Class NumberFormatFrm
 
         ' SelectedIndex is cast directly, so the combo box order must match the LabelsSource
         ' values. The setting is stored before ConfigureSheet reads it.
-        FormatSettings.NumValueLabelsType = CType(GetComboBox.SelectedIndex, LegendStructures.LabelsSource)
-        ConfigureSheet(FormatSettings.NumValueLabelsType, GetSpread, GetSheetView)
+        FormatSettings.NumValueLabelsType = CType(ComboBox.SelectedIndex, LegendStructures.LabelsSource)
+        ConfigureSheet(FormatSettings.NumValueLabelsType, Spread, SheetView)
 
         RefreshFormat(0)
 
@@ -337,8 +337,8 @@ Partial Public NotInheritable Class NumberFormatFrm
         '/// Skip If form is being setup:
         If _isUpdating = False Then Exit Sub
 
-        FormatSettings.DateValueLabelsType = CType(GetSecondComboBox.SelectedIndex, LegendStructures.LabelsSource)
-        ConfigureSheet(FormatSettings.DateValueLabelsType, GetSecondSpread, GetSecondSheetView)
+        FormatSettings.DateValueLabelsType = CType(SecondComboBox.SelectedIndex, LegendStructures.LabelsSource)
+        ConfigureSheet(FormatSettings.DateValueLabelsType, SecondSpread, SecondSheetView)
 
         '/// Set Last Text:
         RefreshFormat(1)
@@ -348,11 +348,11 @@ Partial Public NotInheritable Class NumberFormatFrm
     Private Sub OnDateCategoryChanged(ByVal sender As Object, ByVal e As EventArgs)
 
         '/// Which category is selected:
-        Select Case GetPrecisionListBox.SelectedIndex
+        Select Case PrecisionListBox.SelectedIndex
             ' As with the number list, indices 0 to 3 must match the first four enum values in
             ' order.
             Case 0 To 3
-                FormatSettings.DateFormatCategory = CType(GetPrecisionListBox.SelectedIndex, Enums._DateFormatCategory)
+                FormatSettings.DateFormatCategory = CType(PrecisionListBox.SelectedIndex, Enums._DateFormatCategory)
             Case 4
                 FormatSettings.DateFormatCategory = Enums._DateFormatCategory.CustomLabels
             Case 5
@@ -363,9 +363,9 @@ Partial Public NotInheritable Class NumberFormatFrm
         End Select
 
         '/// Visiblity
-        GetFormatPanel.Visible = False
-        GetInputPanel.Visible = False
-        GetPanel.Visible = False
+        FormatPanel.Visible = False
+        InputPanel.Visible = False
+        Panel.Visible = False
         _panelDataNoneDate.Visible = False
         _labelDataDate.Visible = False
         _labelNoneDate.Visible = False
@@ -377,21 +377,21 @@ Partial Public NotInheritable Class NumberFormatFrm
 
                 ' The list number is the category value plus one, so category 2 fills list 3. The
                 ' list is filled before selecting because filling replaces its items.
-                ListSamples.FillListView(CInt(FormatSettings.DateFormatCategory) + 1, GetHistoryListView)
+                ListSamples.FillListView(CInt(FormatSettings.DateFormatCategory) + 1, HistoryListView)
                 ' DateSelectedIndices needs an entry for each of these categories, and each entry
                 ' must lie within the filled list, or Items() throws.
-                GetHistoryListView.Items(DateSelectedIndices(FormatSettings.DateFormatCategory)).Selected = True
-                GetHistoryListView.Items(DateSelectedIndices(FormatSettings.DateFormatCategory)).Focused = True
-                ChartHelpers.ScrollToItem(DateSelectedIndices(FormatSettings.DateFormatCategory), GetHistoryListView)
-                GetInputPanel.Visible = True
+                HistoryListView.Items(DateSelectedIndices(FormatSettings.DateFormatCategory)).Selected = True
+                HistoryListView.Items(DateSelectedIndices(FormatSettings.DateFormatCategory)).Focused = True
+                ChartHelpers.ScrollToItem(DateSelectedIndices(FormatSettings.DateFormatCategory), HistoryListView)
+                InputPanel.Visible = True
 
             Case Enums._DateFormatCategory.Custom
 
-                GetFormatPanel.Visible = True
+                FormatPanel.Visible = True
 
             Case Enums._DateFormatCategory.CustomLabels
 
-                GetPanel.Visible = True
+                Panel.Visible = True
 
             Case Enums._DateFormatCategory.DataFormat
 

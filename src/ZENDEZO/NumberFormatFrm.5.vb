@@ -16,17 +16,17 @@ Partial Class NumberFormatFrm
         ErrorLabel.Text = FormatSettings.OutNumberFormatString
         ' The alternative panels are stacked at one spot, so switching category only changes which
         ' one shows.
-        RightPanel.Location = GetLeftPanel().Location
-        LeftPanel.Location = GetLeftPanel().Location
-        GetCommandPanel().Location = GetLeftPanel().Location
-        GetDataNoneNumPanel().Location = GetLeftPanel().Location
-        GetNoneNumLabel().Location = GetDataNumLabel().Location
+        RightPanel.Location = LeftPanel.Location
+        LeftPanel.Location = LeftPanel.Location
+        CommandPanel.Location = LeftPanel.Location
+        DataNoneNumPanel.Location = LeftPanel.Location
+        NoneNumLabel.Location = DataNumLabel.Location
         FillNumFormatCategories()
 
         ListSamples.FillCurrencyCombo(CurrencyComboBox)
-        Dim resultList As ListView = GetResultListView()
+        Dim resultList As ListView = ResultListView
         ListSamples.SetupTwoColumnListView(resultList)
-        SetResultListView(resultList)
+        ResultListView = resultList
         ListSamples.FillListBox(0, False, FormatListBox)
 
         ' The first six categories use their enum value as the list index, so their order in
@@ -45,21 +45,21 @@ Partial Class NumberFormatFrm
 
         ' DecimalsAuto drives both radios. The spin box is disabled in auto mode but still gets
         ' the stored count, so switching off auto restores it.
-        GetFractionRadio().Checked = FormatSettings.DecimalsAuto
-        GetPercentRadio().Checked = Not FormatSettings.DecimalsAuto
-        GetDecimalSpinBox().Enabled = Not FormatSettings.DecimalsAuto
-        GetDecimalSpinBox().Value = FormatSettings.NumCustomDecimals
+        FractionRadio.Checked = FormatSettings.DecimalsAuto
+        PercentRadio.Checked = Not FormatSettings.DecimalsAuto
+        DecimalSpinBox.Enabled = Not FormatSettings.DecimalsAuto
+        DecimalSpinBox.Value = FormatSettings.NumCustomDecimals
 
         ' The caption shows the current culture's group separator, so it can differ between
         ' machines.
         DecimalCheckBox.Text = StringTable.ReadString(449295) & Values.NumberFormat.NumberGroupSeparator & StringTable.ReadString(37224)
         ' These checkboxes share positions with the ones they are moved onto.
         ZeroCheckBox.Location = DecimalCheckBox.Location
-        GetRoundCheckBox().Location = NegativeCheckBox.Location
+        RoundCheckBox.Location = NegativeCheckBox.Location
         DecimalCheckBox.Checked = FormatSettings.UseThousandsSep
         NegativeCheckBox.Checked = FormatSettings.SpaceBeforePercent
         ZeroCheckBox.Checked = FormatSettings.LowerCaseE
-        GetRoundCheckBox().Checked = FormatSettings.SpaceBeforeE
+        RoundCheckBox.Checked = FormatSettings.SpaceBeforeE
         ScientificRadioButton.Checked = FormatSettings.NegParenth
         FixedRadioButton.Checked = Not FormatSettings.NegParenth
 
@@ -75,16 +75,16 @@ Partial Class NumberFormatFrm
         ThousandsCheckBox.Checked = FormatSettings.CurrencySymAddSpace
 
         If FormatSettings.NumFormatCategory = Enums._NumFormatCategory.Special Then
-            For Each listItem As Object In GetResultListView().Items
+            For Each listItem As Object In ResultListView.Items
                 ' Each row's second column is parsed before the compare. Only the first matching
                 ' row is flagged and scrolled to.
                 If FormatSettings.OutNumberFormatString = ParseFormatEntry(CStr(CallByName(CallByName(listItem, StringTable.ReadString(449348), CallType.Get, 1), StringTable.ReadString(45512), CallType.Get))) Then
-                    CallByName(CallByName(GetResultListView().Items, StringTable.ReadString(449243), CallType.Get, CallByName(listItem, StringTable.ReadString(449252), CallType.Get)), StringTable.ReadString(449263), CallType.Let, True)
-                    CallByName(CallByName(GetResultListView().Items, StringTable.ReadString(449243), CallType.Get, CallByName(listItem, StringTable.ReadString(449252), CallType.Get)), StringTable.ReadString(449280), CallType.Let, True)
+                    CallByName(CallByName(ResultListView.Items, StringTable.ReadString(449243), CallType.Get, CallByName(listItem, StringTable.ReadString(449252), CallType.Get)), StringTable.ReadString(449263), CallType.Let, True)
+                    CallByName(CallByName(ResultListView.Items, StringTable.ReadString(449243), CallType.Get, CallByName(listItem, StringTable.ReadString(449252), CallType.Get)), StringTable.ReadString(449280), CallType.Let, True)
                     Dim itemIndex As Integer = CInt(CallByName(listItem, StringTable.ReadString(449252), CallType.Get))
-                    resultList = GetResultListView()
+                    resultList = ResultListView
                     ChartHelpers.ScrollToItem(itemIndex, resultList)
-                    SetResultListView(resultList)
+                    ResultListView = resultList
                     Exit For
                 End If
             Next
@@ -105,16 +105,16 @@ Partial Class NumberFormatFrm
 
         FillNumValueLabels()
         ' The combo holds only two entries, so the stored type must convert to 0 or 1.
-        GetComboBox().SelectedIndex = CInt(FormatSettings.NumValueLabelsType)
-        Dim spread As FpSpread = GetSpread()
-        Dim sheet As SheetView = GetSheetView()
+        ComboBox.SelectedIndex = CInt(FormatSettings.NumValueLabelsType)
+        Dim spread As FpSpread = Spread
+        Dim sheet As SheetView = SheetView
         ' The spread and sheet are fetched, configured, then written back. Without the Set calls
         ' the changes would not reach the form.
         ConfigureSheet(FormatSettings.NumValueLabelsType, spread, sheet)
-        SetSheetView(sheet)
-        SetSpread(spread)
+        SheetView = sheet
+        Spread = spread
 
-        With GetDropDownButton()
+        With DropDownButton
             j = 0
             ' Buttons are numbered from 1. The count of 12, or 13 when VarNo > 0, must equal the
             ' number of texts assigned below, or a B(j) slot is left empty or missing.
@@ -154,42 +154,42 @@ Partial Class NumberFormatFrm
         End With
 
         FillDateFormatCategories()
-        GetValueLabel().Text = FormatSettings.OutDateFormatString
-        Dim unitList As ListBox = GetUnitListBox()
+        ValueLabel.Text = FormatSettings.OutDateFormatString
+        Dim unitList As ListBox = UnitListBox
         ListSamples.FillListBox(1, False, unitList)
-        SetUnitListBox(CType(unitList, RenlevoControls.ListBoxNC))
+        UnitListBox = CType(unitList, RenlevoControls.ListBoxNC)
 
         ' Date, Time, DateTime and Custom use their enum value as the index. The other three use 4
         ' to 6, which matches the seven entries from FillDateFormatCategories.
         Select Case FormatSettings.DateFormatCategory
             Case Enums._DateFormatCategory.[Date], Enums._DateFormatCategory.Time, Enums._DateFormatCategory.DateTime, Enums._DateFormatCategory.Custom
-                GetPrecisionListBox().SelectedIndex = CInt(FormatSettings.DateFormatCategory)
+                PrecisionListBox.SelectedIndex = CInt(FormatSettings.DateFormatCategory)
             Case Enums._DateFormatCategory.CustomLabels
-                GetPrecisionListBox().SelectedIndex = 4
+                PrecisionListBox.SelectedIndex = 4
             Case Enums._DateFormatCategory.DataFormat
-                GetPrecisionListBox().SelectedIndex = 5
+                PrecisionListBox.SelectedIndex = 5
             Case Enums._DateFormatCategory.None
-                GetPrecisionListBox().SelectedIndex = 6
+                PrecisionListBox.SelectedIndex = 6
         End Select
 
-        GetFormatPanel().Location = GetInputPanel().Location
-        GetPanel().Location = GetInputPanel().Location
-        GetDataNoneDatePanel().Location = GetInputPanel().Location
-        GetNoneDateLabel().Location = GetDataDateLabel().Location
+        FormatPanel.Location = InputPanel.Location
+        Panel.Location = InputPanel.Location
+        DataNoneDatePanel.Location = InputPanel.Location
+        NoneDateLabel.Location = DataDateLabel.Location
 
         ' None, CustomLabels and DataFormat need no list selection.
         Select Case FormatSettings.DateFormatCategory
             Case Enums._DateFormatCategory.None
             Case Enums._DateFormatCategory.Custom
-                For Each unitItem As Object In GetUnitListBox().Items
+                For Each unitItem As Object In UnitListBox.Items
                     If FormatSettings.OutDateFormatString = unitItem Then
-                        GetUnitListBox().SelectedItem = unitItem
+                        UnitListBox.SelectedItem = unitItem
                         foundDateFormat = True
                         Exit For
                     End If
                 Next
                 If Not foundDateFormat Then
-                    GetAmountTextBox().Text = FormatSettings.OutDateFormatString
+                    AmountTextBox.Text = FormatSettings.OutDateFormatString
                 End If
             Case Enums._DateFormatCategory.CustomLabels
             Case Enums._DateFormatCategory.DataFormat
@@ -199,22 +199,22 @@ Partial Class NumberFormatFrm
             Case Else
                 SelectFormatItem()
                 DateSelectedIndices(CInt(FormatSettings.DateFormatCategory)) = 0
-                If GetHistoryListView().SelectedIndices IsNot Nothing Then
-                    If GetHistoryListView().SelectedIndices.Count = 1 Then
-                        DateSelectedIndices(CInt(FormatSettings.DateFormatCategory)) = GetHistoryListView().SelectedIndices(0)
+                If HistoryListView.SelectedIndices IsNot Nothing Then
+                    If HistoryListView.SelectedIndices.Count = 1 Then
+                        DateSelectedIndices(CInt(FormatSettings.DateFormatCategory)) = HistoryListView.SelectedIndices(0)
                     End If
                 End If
         End Select
 
         FillDateValueLabels()
-        GetSecondComboBox().SelectedIndex = CInt(FormatSettings.DateValueLabelsType)
-        spread = GetSecondSpread()
-        sheet = GetSecondSheetView()
+        SecondComboBox.SelectedIndex = CInt(FormatSettings.DateValueLabelsType)
+        spread = SecondSpread
+        sheet = SecondSheetView
         ConfigureSheet(FormatSettings.DateValueLabelsType, spread, sheet)
-        SetSecondSheetView(sheet)
-        SetSecondSpread(spread)
+        SecondSheetView = sheet
+        SecondSpread = spread
 
-        With GetPresetListsDateButton()
+        With PresetListsDateButton
             o = 0
             ' The date menu repeats the first six number-menu texts, plus the VarNo entry. The
             ' count of 6 or 7 must match the assignments.
@@ -244,9 +244,9 @@ Partial Class NumberFormatFrm
         ' Tertiary variables open on the date tab (index 1). Every other kind opens the number
         ' tab.
         If FormatSettings.VarDataType = Values.DataKind.Tertiary Then
-            GetMainTabs().SelectedIndex = 1
+            MainTabs.SelectedIndex = 1
         Else
-            GetMainTabs().SelectedIndex = 0
+            MainTabs.SelectedIndex = 0
         End If
     End Sub
 
@@ -266,7 +266,7 @@ Partial Class NumberFormatFrm
     End Sub
 
     Private Sub FillDateFormatCategories()
-        With GetPrecisionListBox().Items
+        With PrecisionListBox.Items
             .Clear()
             .Add(StringTable.ReadString(383152))
             .Add(StringTable.ReadString(193483))
@@ -279,7 +279,7 @@ Partial Class NumberFormatFrm
     End Sub
 
     Private Sub FillNumValueLabels()
-        With GetComboBox().Items
+        With ComboBox.Items
             .Clear()
             .Add(StringTable.ReadString(450462))
             .Add(StringTable.ReadString(450533))
@@ -287,7 +287,7 @@ Partial Class NumberFormatFrm
     End Sub
 
     Private Sub FillDateValueLabels()
-        With GetSecondComboBox().Items
+        With SecondComboBox.Items
             .Clear()
             .Add(StringTable.ReadString(450462))
             .Add(StringTable.ReadString(450533))

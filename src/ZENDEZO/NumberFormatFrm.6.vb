@@ -53,12 +53,12 @@ Partial Public NotInheritable Class NumberFormatFrm
 			End Select
 
 			MinusLabel.Text = StringTable.ReadString(380768)
-			GetMaxLabel.Text = StringTable.ReadString(380787)
-			GetStepLabel.Text = StringTable.ReadString(379845)
+			MaxLabel.Text = StringTable.ReadString(380787)
+			StepLabel.Text = StringTable.ReadString(379845)
 
 			PositiveLabel.Text = CStr(Value1)
-			GetMinLabel.Text = CStr(Value2)
-			GetSpinLabel.Text = CStr(Value3)
+			MinLabel.Text = CStr(Value2)
+			SpinLabel.Text = CStr(Value3)
 
 			PrefixLabel.Text = StringTable.ReadString(444544)
 			SuffixLabel.Text = StringTable.ReadString(444544)
@@ -67,8 +67,8 @@ Partial Public NotInheritable Class NumberFormatFrm
 			If FormatSettings.NumFormatCategory = Enums._NumFormatCategory.CustomLabels Then
 
 				PositiveLabel.Text = ""
-				GetMinLabel.Text = ""
-				GetSpinLabel.Text = ""
+				MinLabel.Text = ""
+				SpinLabel.Text = ""
 				PrefixLabel.Text = ""
 				SuffixLabel.Text = ""
 				HelpLabel.Text = ""
@@ -77,12 +77,12 @@ Partial Public NotInheritable Class NumberFormatFrm
 				' depends on whether value labels are switched on.
 				If FormatSettings.NumValueLabelsType = LegendStructures.LabelsSource.[On] Then
 					MinusLabel.Text = StringTable.ReadString(450693)
-					GetMaxLabel.Text = StringTable.ReadString(450859)
-					GetStepLabel.Text = StringTable.ReadString(451027)
+					MaxLabel.Text = StringTable.ReadString(450859)
+					StepLabel.Text = StringTable.ReadString(451027)
 				Else
 					MinusLabel.Text = StringTable.ReadString(451181)
-					GetMaxLabel.Text = StringTable.ReadString(451349)
-					GetStepLabel.Text = StringTable.ReadString(451531)
+					MaxLabel.Text = StringTable.ReadString(451349)
+					StepLabel.Text = StringTable.ReadString(451531)
 				End If
 				ExampleLabel.Text = ""
 				NoteLabel.Text = ""
@@ -130,38 +130,38 @@ Partial Public NotInheritable Class NumberFormatFrm
 
 			' A fixed date and time keeps the sample output the same on every run.
 			Value1 = New DateTime(2023, 6, 5, 7, 32, 15)
-			GetErrorLabel.Text = FormatSettings.OutDateFormatString
-			GetCaptionLabel.Text = Format(Value1, StringTable.ReadString(372941))
-			GetSymbolLabel.Text = StringTable.ReadString(448051)
-			GetDateInfo2Label.Text = ""
-			GetDateInfo3Label.Text = ""
-			GetHintLabel.Text = StringTable.ReadString(444544)
+			ErrorLabel.Text = FormatSettings.OutDateFormatString
+			CaptionLabel.Text = Format(Value1, StringTable.ReadString(372941))
+			SymbolLabel.Text = StringTable.ReadString(448051)
+			DateInfo2Label.Text = ""
+			DateInfo3Label.Text = ""
+			HintLabel.Text = StringTable.ReadString(444544)
 
 			If FormatSettings.DateFormatCategory = Enums._DateFormatCategory.CustomLabels Then
-				GetCaptionLabel.Text = ""
-				GetHintLabel.Text = ""
+				CaptionLabel.Text = ""
+				HintLabel.Text = ""
 				If FormatSettings.DateValueLabelsType = LegendStructures.LabelsSource.[On] Then
-					GetSymbolLabel.Text = StringTable.ReadString(451738)
-					GetDateInfo2Label.Text = StringTable.ReadString(451914)
-					GetDateInfo3Label.Text = StringTable.ReadString(451027)
+					SymbolLabel.Text = StringTable.ReadString(451738)
+					DateInfo2Label.Text = StringTable.ReadString(451914)
+					DateInfo3Label.Text = StringTable.ReadString(451027)
 				Else
-					GetSymbolLabel.Text = StringTable.ReadString(452080)
-					GetDateInfo2Label.Text = StringTable.ReadString(452258)
-					GetDateInfo3Label.Text = StringTable.ReadString(451531)
+					SymbolLabel.Text = StringTable.ReadString(452080)
+					DateInfo2Label.Text = StringTable.ReadString(452258)
+					DateInfo3Label.Text = StringTable.ReadString(451531)
 				End If
 
 			ElseIf FormatSettings.DateFormatCategory = Enums._DateFormatCategory.DataFormat Then
 
 				If FormatSettings.VarDataType = Values.DataKind.Tertiary Then
 					' An empty column format falls back to the default date format string.
-					GetSuffixLabel.Text = ListSamples.FormatByVariantType(Value1, If(FormatSettings.VarFormat = "", StringTable.ReadString(383032), FormatSettings.VarFormat), FormatSettings.VarDataType) & StringTable.ReadString(451695)
+					SuffixLabel.Text = ListSamples.FormatByVariantType(Value1, If(FormatSettings.VarFormat = "", StringTable.ReadString(383032), FormatSettings.VarFormat), FormatSettings.VarDataType) & StringTable.ReadString(451695)
 				Else
-					GetSuffixLabel.Text = Format(Value1, StringTable.ReadString(383032)) & StringTable.ReadString(451695)
+					SuffixLabel.Text = Format(Value1, StringTable.ReadString(383032)) & StringTable.ReadString(451695)
 				End If
 
 			Else
 
-				GetSuffixLabel.Text = Format(Value1, FormatSettings.OutDateFormatString)
+				SuffixLabel.Text = Format(Value1, FormatSettings.OutDateFormatString)
 
 			End If
 

@@ -34,15 +34,15 @@ Partial Public NotInheritable Class NumberFormatFrm
                 spread.ContextMenuStrip = Nothing
                 spread.AllowUndo = False
 
-                ' GetSpread() is the numeric list and the other grid is the date list. Each grid
+                ' Spread is the numeric list and the other grid is the date list. Each grid
                 ' has its own preset and copy buttons, so only that pair is toggled.
-                If (spread Is GetSpread()) Then
-                    GetDropDownButton().Enabled = False
-                    GetButton().Enabled = False
+                If (spread Is Spread) Then
+                    DropDownButton.Enabled = False
+                    Button.Enabled = False
 
                 Else
-                    GetPresetListsDateButton().Enabled = False
-                    GetSecondButton().Enabled = False
+                    PresetListsDateButton.Enabled = False
+                    SecondButton.Enabled = False
                 End If
 
                 ' The preview shows the variable's own labels. If it has none but a variable is
@@ -99,26 +99,26 @@ Partial Public NotInheritable Class NumberFormatFrm
                 spread.TabStop = True
                 spread.AllowUndo = True
 
-                If (spread Is GetSpread()) Then
-                    spread.ContextMenuStrip = GetContextMenu()
-                    GetDropDownButton().Enabled = True
+                If (spread Is Spread) Then
+                    spread.ContextMenuStrip = ContextMenu
+                    DropDownButton.Enabled = True
                     ' The copy-from-variable button is enabled only when a variable is selected
                     ' (VarNo > 0), since it has nothing to copy otherwise.
                     If FormatSettings.VarNo > 0 Then
-                        GetButton().Enabled = True
+                        Button.Enabled = True
                     End If
 
                 Else
-                    spread.ContextMenuStrip = GetSecondContextMenu()
-                    GetPresetListsDateButton().Enabled = True
+                    spread.ContextMenuStrip = SecondContextMenu
+                    PresetListsDateButton.Enabled = True
                     If FormatSettings.VarNo > 0 Then
-                        GetSecondButton().Enabled = True
+                        SecondButton.Enabled = True
                     End If
 
                 End If
                 ' The numeric grid loads from NumValueLabelsString and the date grid from
                 ' DateValueLabelsString. SaveLabelList writes back to the same pair.
-                If (spread Is GetSpread()) Then
+                If (spread Is Spread) Then
                     formats.NumValueLabels = LabelFormatter.ParseLabelPairs(FormatSettings.NumValueLabelsString, formats.Values, formats.Labels, True)
                 Else
                     formats.NumValueLabels = LabelFormatter.ParseLabelPairs(FormatSettings.DateValueLabelsString, formats.Values, formats.Labels, True)
@@ -138,20 +138,20 @@ Partial Public NotInheritable Class NumberFormatFrm
                 ' cases.
                 If FormatSettings.NumValueLabelsType = LabelsSource.Off Then
                     Dim vl As ValueLabelListType
-                    Dim sheet As FarPoint.Win.Spread.SheetView = GetSheetView()
+                    Dim sheet As FarPoint.Win.Spread.SheetView = SheetView
                     ReadValueLabelsFromSheet(vl, sheet)
                     ' The sheet is read before it is set back. BuildLabelText then works on what
                     ' was read.
-                    SetSheetView(sheet)
+                    SheetView = sheet
                     FormatSettings.NumValueLabelsString = LabelFormatter.BuildLabelText(vl)
                 End If
 
             Case (1)
                 If FormatSettings.DateValueLabelsType = LabelsSource.Off Then
                     Dim vl As ValueLabelListType
-                    Dim sheet As FarPoint.Win.Spread.SheetView = GetSecondSheetView()
+                    Dim sheet As FarPoint.Win.Spread.SheetView = SecondSheetView
                     ReadValueLabelsFromSheet(vl, sheet)
-                    SetSecondSheetView(sheet)
+                    SecondSheetView = sheet
                     FormatSettings.DateValueLabelsString = LabelFormatter.BuildLabelText(vl)
                 End If
 
@@ -171,19 +171,19 @@ Partial Public NotInheritable Class NumberFormatFrm
 
         Select Case keyData
             Case (System.Windows.Forms.Keys.Tab)
-                If (GetSpread().Focused = True) Then
-                    get_CancelButton().Focus()
+                If (Spread.Focused = True) Then
+                    CancelButton.Focus()
                     Return True
-                ElseIf (GetSecondSpread().Focused = True) Then
-                    get_CancelButton().Focus()
+                ElseIf (SecondSpread.Focused = True) Then
+                    CancelButton.Focus()
                     Return True
                 End If
             Case (System.Windows.Forms.Keys.Tab Or System.Windows.Forms.Keys.Shift)
-                If (GetSpread().Focused = True) Then
-                    GetDropDownButton().Focus()
+                If (Spread.Focused = True) Then
+                    DropDownButton.Focus()
                     Return True
-                ElseIf (GetSecondSpread().Focused = True) Then
-                    GetPresetListsDateButton().Focus()
+                ElseIf (SecondSpread.Focused = True) Then
+                    PresetListsDateButton.Focus()
                     Return True
                 End If
         End Select
@@ -198,7 +198,7 @@ Partial Public NotInheritable Class NumberFormatFrm
 
         ' The confirmation appears only when the first two columns already hold rows. An empty
         ' grid is filled without asking.
-        If (ProcDataHelpers.GetLastFilledRowInColumns(GetSheetView(), 0, 1) > 0) Then
+        If (ProcDataHelpers.GetLastFilledRowInColumns(SheetView, 0, 1) > 0) Then
             If MessageBox.Show("This will erase all your current values/labels. Proceed?", _
                                "RENLEVO Input", _
                                MessageBoxButtons.YesNo, _
@@ -212,9 +212,9 @@ Partial Public NotInheritable Class NumberFormatFrm
             ' _isLoaded is True only while FillDistinctValues writes the sheet. It is cleared
             ' before SaveLabelList reads the result back.
             _isLoaded = True
-            Dim sheet As FarPoint.Win.Spread.SheetView = GetSheetView()
+            Dim sheet As FarPoint.Win.Spread.SheetView = SheetView
             FillDistinctValues(FormatSettings.VarNo, sheet)
-            SetSheetView(sheet)
+            SheetView = sheet
             _isLoaded = False
             SaveLabelList(0)
         End If
@@ -223,12 +223,12 @@ Partial Public NotInheritable Class NumberFormatFrm
     Private Sub BuildNumericValueLabels(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         Dim proceed As Boolean
-        Dim presetIndex As Integer = GetDropDownButton().SelectedIndex
+        Dim presetIndex As Integer = DropDownButton.SelectedIndex
         proceed = True
 
         ' A preset replaces the grid's whole content, so the user is asked first only when it
         ' already has data.
-        If (ProcDataHelpers.GetLastFilledRowInColumns(GetSheetView(), 0, 2) > 0) Then
+        If (ProcDataHelpers.GetLastFilledRowInColumns(SheetView, 0, 2) > 0) Then
             If MessageBox.Show(StringTable.ReadString(453193), _
                                "RENLEVO Input", _
                                MessageBoxButtons.YesNo, _
@@ -335,9 +335,9 @@ Partial Public NotInheritable Class NumberFormatFrm
             End Select
             ' The preset is written to the sheet and set back before SaveLabelList(0).
             ' SaveLabelList reads the grid, so calling it earlier would store the old content.
-            Dim sheet As FarPoint.Win.Spread.SheetView = GetSheetView()
+            Dim sheet As FarPoint.Win.Spread.SheetView = SheetView
             WriteValueLabelsToSheet(vl, sheet)
-            SetSheetView(sheet)
+            SheetView = sheet
             SaveLabelList(0)
         End If
     End Sub
@@ -346,32 +346,32 @@ Partial Public NotInheritable Class NumberFormatFrm
 
         ' In edit mode the first item is relabelled, and the second item, the sixth item and the
         ' separator are hidden. Its Enabled state is left as the previous opening set it.
-        If GetSpread().EditMode Then
-            GetSecondMenuItem().Visible = False
-            GetFirstMenuItem().Text = "Undo/Redo"
-            GetSixthMenuItem().Visible = False
-            GetSecondSeparator().Visible = False
+        If Spread.EditMode Then
+            SecondMenuItem.Visible = False
+            FirstMenuItem.Text = "Undo/Redo"
+            SixthMenuItem.Visible = False
+            SecondSeparator.Visible = False
             Exit Sub
         End If
         ' The menu items persist between openings. The non-edit path must restore everything the
         ' edit-mode branch hid or relabelled.
-        GetSixthMenuItem().Visible = True
+        SixthMenuItem.Visible = True
 
-        GetSecondMenuItem().Visible = True
+        SecondMenuItem.Visible = True
 
-        GetSecondSeparator().Visible = True
-        GetFirstMenuItem().Text = "Undo Typing"
+        SecondSeparator.Visible = True
+        FirstMenuItem.Text = "Undo Typing"
 
-        If GetSpread().UndoManager.CanUndo Then
-            GetFirstMenuItem().Enabled = True
+        If Spread.UndoManager.CanUndo Then
+            FirstMenuItem.Enabled = True
         Else
-            GetFirstMenuItem().Enabled = False
+            FirstMenuItem.Enabled = False
         End If
 
-        If GetSpread().UndoManager.CanRedo Then
-            GetSecondMenuItem().Enabled = True
+        If Spread.UndoManager.CanRedo Then
+            SecondMenuItem.Enabled = True
         Else
-            GetSecondMenuItem().Enabled = False
+            SecondMenuItem.Enabled = False
         End If
 
     End Sub

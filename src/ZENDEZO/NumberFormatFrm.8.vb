@@ -13,22 +13,22 @@ Partial Public NotInheritable Class NumberFormatFrm
 
         ' While a cell is being edited, the menu acts on that cell's text editor and not on the
         ' sheet's undo history.
-        If GetSpread().EditMode Then
+        If Spread.EditMode Then
             Dim TypedEditor As GeneralEditor
-            TypedEditor = GetSpread().EditingControl
+            TypedEditor = Spread.EditingControl
             With TypedEditor
                 Select Case DirectCast(sender, ToolStripMenuItem).Name
-                    Case GetThirdMenuItem().Name
+                    Case ThirdMenuItem.Name
                         .Cut()
-                    Case GetFourthMenuItem().Name
+                    Case FourthMenuItem.Name
                         .Copy()
-                    Case GetFifthMenuItem().Name
+                    Case FifthMenuItem.Name
                         .Paste()
-                    Case GetFirstMenuItem().Name
+                    Case FirstMenuItem.Name
                         .Undo()
                         ' The editor undo is turned off after one use. EnableUndoOnEditorNotify
                         ' turns it back on when the editor reports a change.
-                        GetFirstMenuItem().Enabled = False
+                        FirstMenuItem.Enabled = False
                 End Select
             End With
         Else
@@ -37,28 +37,28 @@ Partial Public NotInheritable Class NumberFormatFrm
             Dim undo3 As PasteRangeUndoAction
 
             Select Case DirectCast(sender, ToolStripMenuItem).Name
-                Case GetThirdMenuItem().Name
+                Case ThirdMenuItem.Name
                     ' Cut and paste go through the UndoManager as undo actions, so the Undo item
                     ' can reverse them. The Boolean results are not used.
                     undoAction = New FarPoint.Win.Spread.UndoRedo.ClipboardCutUndoAction
-                    Dim unused As Boolean = GetSpread().UndoManager.PerformUndoAction(undoAction)
+                    Dim unused As Boolean = Spread.UndoManager.PerformUndoAction(undoAction)
 
-                Case GetFourthMenuItem().Name
-                    GetSheetView().ClipboardCopy()
+                Case FourthMenuItem.Name
+                    SheetView.ClipboardCopy()
 
-                Case GetFifthMenuItem().Name
+                Case FifthMenuItem.Name
                     undo2 = New FarPoint.Win.Spread.UndoRedo.ClipboardPasteUndoAction
-                    Dim unused As Boolean = GetSpread().UndoManager.PerformUndoAction(undo2)
+                    Dim unused As Boolean = Spread.UndoManager.PerformUndoAction(undo2)
 
-                Case GetSixthMenuItem().Name
+                Case SixthMenuItem.Name
                     undo3 = New PasteRangeUndoAction
-                    Dim undo3answer As Boolean = GetSpread().UndoManager.PerformUndoAction(undo3)
+                    Dim undo3answer As Boolean = Spread.UndoManager.PerformUndoAction(undo3)
 
-                Case GetFirstMenuItem().Name
-                    Dim answer As Boolean = GetSpread().UndoManager.Undo
+                Case FirstMenuItem.Name
+                    Dim answer As Boolean = Spread.UndoManager.Undo
 
-                Case GetSecondMenuItem().Name
-                    Dim answer As Boolean = GetSpread().UndoManager.Redo
+                Case SecondMenuItem.Name
+                    Dim answer As Boolean = Spread.UndoManager.Redo
             End Select
         End If
 
@@ -66,14 +66,14 @@ Partial Public NotInheritable Class NumberFormatFrm
     End Sub
 
 	Private Sub EnableUndoOnEditorNotify(ByVal sender As System.Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs)
-		GetFirstMenuItem().Enabled = True
+		FirstMenuItem.Enabled = True
 	End Sub
 
 	Private Sub OnEditStarting(ByVal sender As System.Object, ByVal e As System.EventArgs)
 		' The editing control gets the same context menu as the grid. Undo stays off until the
 		' editor reports a change.
-		GetSpread().EditingControl.ContextMenuStrip = GetContextMenu()
-		GetFirstMenuItem().Enabled = False
+		Spread.EditingControl.ContextMenuStrip = ContextMenu
+		FirstMenuItem.Enabled = False
 
         Dim SpreadRef As FarPoint.Win.Spread.FpSpread = DirectCast(sender, FarPoint.Win.Spread.FpSpread)
         ' Arrow-key handling is set from the value of the cell being edited. ResetNumberFormat and
@@ -90,11 +90,11 @@ Partial Public NotInheritable Class NumberFormatFrm
 	End Sub
 
 	Private Sub UseFirstFocusRenderer(ByVal sender As System.Object, ByVal e As System.EventArgs)
-		GetSpread().FocusRenderer = AppHost.ActiveDataFactory.GetActiveForm().ActiveMarquee
+		Spread.FocusRenderer = AppHost.ActiveDataFactory.GetActiveForm().ActiveMarquee
 	End Sub
 
 	Private Sub UseSecondFocusRenderer(ByVal sender As System.Object, ByVal e As System.EventArgs)
-		GetSpread().FocusRenderer = AppHost.ActiveDataFactory.GetActiveForm().ActiveDotted
+		Spread.FocusRenderer = AppHost.ActiveDataFactory.GetActiveForm().ActiveDotted
 	End Sub
 
 	Private Sub OnValueLabelCellChanged(ByVal sender As System.Object, ByVal e As FarPoint.Win.Spread.SheetViewEventArgs)
@@ -116,7 +116,7 @@ Partial Public NotInheritable Class NumberFormatFrm
 
         ' The Yes/No prompt appears only when the second sheet already has filled rows. Any answer
         ' but Yes leaves the sheet and the saved list as they were.
-        If ProcDataHelpers.GetLastFilledRowInColumns(GetSecondSheetView(), 0, 1) > 0 Then
+        If ProcDataHelpers.GetLastFilledRowInColumns(SecondSheetView, 0, 1) > 0 Then
             If MessageBox.Show(StringTable.ReadString(452896), StringTable.ReadString(453166), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) <> DialogResult.Yes Then
                 SaveOK = False
             End If
@@ -128,9 +128,9 @@ Partial Public NotInheritable Class NumberFormatFrm
 			' SaveLabelList(1) below runs after the flag is cleared.
 			_isLoaded = True
 
-            Dim SheetRef As FarPoint.Win.Spread.SheetView = GetSecondSheetView()
+            Dim SheetRef As FarPoint.Win.Spread.SheetView = SecondSheetView
             Call FillDistinctValues(FormatSettings.VarNo, SheetRef)
-            Call SetSecondSheetView(SheetRef)
+            SecondSheetView = SheetRef
 
             _isLoaded = False
             SaveLabelList(1)
@@ -139,12 +139,12 @@ Partial Public NotInheritable Class NumberFormatFrm
     End Sub
 
 	Private Sub BuildDatedValueLabels(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim Answer As Integer = GetPresetListsDateButton().SelectedIndex
+        Dim Answer As Integer = PresetListsDateButton.SelectedIndex
 		Dim SaveOK As Boolean = True
 
 		' This checks one more column than ApplyNumberFormat does. Any answer but Yes leaves the
 		' sheet unchanged.
-		If ProcDataHelpers.GetLastFilledRowInColumns(GetSecondSheetView(), 0, 2) > 0 Then
+		If ProcDataHelpers.GetLastFilledRowInColumns(SecondSheetView, 0, 2) > 0 Then
 
 			If MessageBox.Show(StringTable.ReadString(453193), StringTable.ReadString(453166), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) <> DialogResult.Yes Then
 				SaveOK = False
@@ -221,9 +221,9 @@ Partial Public NotInheritable Class NumberFormatFrm
 					ValueLabelList.NumValueLabels = LabelFormatter.ParseLabelPairs(FormatSettings.VarValueLabel, ValueLabelList.Values, ValueLabelList.Labels, True)
 			End Select
 
-			Dim SheetRef As FarPoint.Win.Spread.SheetView = GetSecondSheetView()
+			Dim SheetRef As FarPoint.Win.Spread.SheetView = SecondSheetView
 			Call WriteValueLabelsToSheet(ValueLabelList, SheetRef)
-			Call SetSecondSheetView(SheetRef)
+			SecondSheetView = SheetRef
 
 			SaveLabelList(1)
 
@@ -232,31 +232,31 @@ Partial Public NotInheritable Class NumberFormatFrm
 
 	Private Sub ContextMenuOpening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs)
 
-		If GetSecondSpread().EditMode Then
+		If SecondSpread.EditMode Then
 			' Inside the editor, only editor commands apply, so redo, paste-range and their
 			' separator are hidden. The undo item gets editor-specific text.
-			GetEighthMenuItem().Visible = False
-			GetSeventhMenuItem().Text = StringTable.ReadString(414799)
-			GetTwelfthMenuItem().Visible = False
-			GetFourthSeparator().Visible = False
+			EighthMenuItem.Visible = False
+			SeventhMenuItem.Text = StringTable.ReadString(414799)
+			TwelfthMenuItem.Visible = False
+			FourthSeparator.Visible = False
 		Else
-			GetTwelfthMenuItem().Visible = True
-			GetEighthMenuItem().Visible = True
-			GetFourthSeparator().Visible = True
-			GetSeventhMenuItem().Text = StringTable.ReadString(122925)
+			TwelfthMenuItem.Visible = True
+			EighthMenuItem.Visible = True
+			FourthSeparator.Visible = True
+			SeventhMenuItem.Text = StringTable.ReadString(122925)
 
 			' Outside edit mode, undo and redo follow the UndoManager's state each time the menu
 			' opens.
-			If GetSecondSpread().UndoManager.CanUndo Then
-				GetSeventhMenuItem().Enabled = True
+			If SecondSpread.UndoManager.CanUndo Then
+				SeventhMenuItem.Enabled = True
 			Else
-				GetSeventhMenuItem().Enabled = False
+				SeventhMenuItem.Enabled = False
 			End If
 
-			If GetSecondSpread().UndoManager.CanRedo Then
-				GetEighthMenuItem().Enabled = True
+			If SecondSpread.UndoManager.CanRedo Then
+				EighthMenuItem.Enabled = True
 			Else
-				GetEighthMenuItem().Enabled = False
+				EighthMenuItem.Enabled = False
 			End If
 		End If
 
@@ -266,8 +266,8 @@ Partial Public NotInheritable Class NumberFormatFrm
 	''' Same setup as OnEditStarting, applied to the second grid and its context menu.
 	''' </summary>
 	Private Sub SheetOnEditStarting(ByVal sender As System.Object, ByVal e As System.EventArgs)
-		GetSecondSpread().EditingControl.ContextMenuStrip = GetSecondContextMenu()
-		GetSeventhMenuItem().Enabled = False
+		SecondSpread.EditingControl.ContextMenuStrip = SecondContextMenu
+		SeventhMenuItem.Enabled = False
 
         Dim SecondSpreadRef As FarPoint.Win.Spread.FpSpread = DirectCast(sender, FarPoint.Win.Spread.FpSpread)
 
@@ -286,21 +286,21 @@ Partial Public NotInheritable Class NumberFormatFrm
 	''' </summary>
 	Private Sub SheetEditMenuItemClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
-        If GetSecondSpread().EditMode Then
+        If SecondSpread.EditMode Then
 
             Dim TypedEditor As GeneralEditor
-            TypedEditor = GetSecondSpread().EditingControl
+            TypedEditor = SecondSpread.EditingControl
             With TypedEditor
                 Select Case DirectCast(sender, ToolStripMenuItem).Name
-                    Case GetNinthMenuItem().Name
+                    Case NinthMenuItem.Name
                         .Cut()
-                    Case GetTenthMenuItem().Name
+                    Case TenthMenuItem.Name
                         .Copy()
-                    Case GetEleventhMenuItem().Name
+                    Case EleventhMenuItem.Name
                         .Paste()
-                    Case GetSeventhMenuItem().Name
+                    Case SeventhMenuItem.Name
                         .Undo()
-                        GetSeventhMenuItem().Enabled = False
+                        SeventhMenuItem.Enabled = False
                 End Select
             End With
 
@@ -311,27 +311,27 @@ Partial Public NotInheritable Class NumberFormatFrm
             Dim undo3 As PasteRangeUndoAction
 
             Select Case DirectCast(sender, ToolStripMenuItem).Name
-                Case GetNinthMenuItem().Name
+                Case NinthMenuItem.Name
                     undoAction = New FarPoint.Win.Spread.UndoRedo.ClipboardCutUndoAction
-                    Dim unused As Boolean = GetSecondSpread().UndoManager.PerformUndoAction(undoAction)
+                    Dim unused As Boolean = SecondSpread.UndoManager.PerformUndoAction(undoAction)
 
-                Case GetTenthMenuItem().Name
-                    GetSecondSheetView().ClipboardCopy()
+                Case TenthMenuItem.Name
+                    SecondSheetView.ClipboardCopy()
 
-                Case GetEleventhMenuItem().Name
+                Case EleventhMenuItem.Name
                     undo2 = New FarPoint.Win.Spread.UndoRedo.ClipboardPasteUndoAction
-                    Dim unused As Boolean = GetSecondSpread().UndoManager.PerformUndoAction(undo2)
+                    Dim unused As Boolean = SecondSpread.UndoManager.PerformUndoAction(undo2)
 
-                Case GetTwelfthMenuItem().Name
+                Case TwelfthMenuItem.Name
                     undo3 = New PasteRangeUndoAction
 
-                    Dim undo3answer As Boolean = GetSecondSpread().UndoManager.PerformUndoAction(undo3)
+                    Dim undo3answer As Boolean = SecondSpread.UndoManager.PerformUndoAction(undo3)
 
-                Case GetSeventhMenuItem().Name
-                    Dim answer As Boolean = GetSecondSpread().UndoManager.Undo
+                Case SeventhMenuItem.Name
+                    Dim answer As Boolean = SecondSpread.UndoManager.Undo
 
-                Case GetEighthMenuItem().Name
-                    Dim answer As Boolean = GetSecondSpread().UndoManager.Redo
+                Case EighthMenuItem.Name
+                    Dim answer As Boolean = SecondSpread.UndoManager.Redo
             End Select
 
         End If
@@ -339,15 +339,15 @@ Partial Public NotInheritable Class NumberFormatFrm
     End Sub
 
 	Private Sub SheetEnableUndoOnEditorNotify(ByVal sender As System.Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs)
-		GetSeventhMenuItem().Enabled = True
+		SeventhMenuItem.Enabled = True
 	End Sub
 
 	Private Sub SheetUseFirstFocusRenderer(ByVal sender As System.Object, ByVal e As System.EventArgs)
-		GetSecondSpread().FocusRenderer = AppHost.ActiveDataFactory.GetActiveForm().ActiveMarquee
+		SecondSpread.FocusRenderer = AppHost.ActiveDataFactory.GetActiveForm().ActiveMarquee
 	End Sub
 
 	Private Sub SheetUseSecondFocusRenderer(ByVal sender As System.Object, ByVal e As System.EventArgs)
-		GetSecondSpread().FocusRenderer = AppHost.ActiveDataFactory.GetActiveForm().ActiveDotted
+		SecondSpread.FocusRenderer = AppHost.ActiveDataFactory.GetActiveForm().ActiveDotted
 	End Sub
 
 	Private Sub OnDateCellChanged(ByVal sender As System.Object, ByVal e As FarPoint.Win.Spread.SheetViewEventArgs)

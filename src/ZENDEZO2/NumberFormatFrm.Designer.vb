@@ -3,10 +3,7 @@ Partial Public NotInheritable Class NumberFormatFrm
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents _btnPresetListsNum As RenlevoControls.DropDownButton
-    Friend WithEvents _panelBlueBorder2 As RenlevoControls.PanelBlueBorder
-    Friend WithEvents _fpSpread1 As FarPoint.Win.Spread.FpSpread
     Friend WithEvents _fpSpread1Sheet1 As FarPoint.Win.Spread.SheetView
-    Friend WithEvents _labelNC4 As RenlevoControls.LabelNC
     Friend WithEvents _dropDownNumTextType As RenlevoControls.ComboBoxNC
     Friend WithEvents _btnInsertValuesNum As RenlevoControls.ButtonNC
     Friend WithEvents _contextEditNum As System.Windows.Forms.ContextMenuStrip
@@ -20,10 +17,7 @@ Partial Public NotInheritable Class NumberFormatFrm
     Friend WithEvents _numMenuDelete As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _panelDateTextFormat As RenlevoControls.PanelNC
     Friend WithEvents _btnInsertValuesDate As RenlevoControls.ButtonNC
-    Friend WithEvents _panelBlueBorder3 As RenlevoControls.PanelBlueBorder
-    Friend WithEvents _fpSpread2 As FarPoint.Win.Spread.FpSpread
     Friend WithEvents _fpSpread2Sheet1 As FarPoint.Win.Spread.SheetView
-    Friend WithEvents _labelNC1 As RenlevoControls.LabelNC
     Friend WithEvents _dropDownDateTextType As RenlevoControls.ComboBoxNC
     Friend WithEvents _contextEditDate As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents _dateMenuUndo As System.Windows.Forms.ToolStripMenuItem
