@@ -3,8 +3,6 @@ Partial Public NotInheritable Class OddsRatioFrm
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents _formBackPanel As RenlevoControls.PanelFormBack
-    Friend WithEvents _contentPanel As RenlevoControls.PanelNC
-    Friend WithEvents _closeButton As RenlevoControls.ButtonNC
     Friend WithEvents _outerBorderPanel As RenlevoControls.PanelBlueBorder
     Friend WithEvents _oddsInnerPanel As RenlevoControls.PanelNC
     Friend WithEvents _propInnerPanel As RenlevoControls.PanelNC

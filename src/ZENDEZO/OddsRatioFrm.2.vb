@@ -14,7 +14,7 @@ Partial Public NotInheritable Class OddsRatioFrm
                 ImageFactory.ScaleFormForDpi(Me, True)
             End If
             HelpButton.Image = ImageFactory.GetScaledImage(ImageResources.Procs_Favorites_Add, 0.9, True)
-            ImageFactory.RestoreFormLayout(Me, 620, 736, 620, 736, GetTabControlNC07().SelectedIndex, 0)
+            ImageFactory.RestoreFormLayout(Me, 620, 736, 620, 736, TabControlNC07.SelectedIndex, 0)
             GlobalSettings.ProcedureEntries(144).LoadFormHelpPage = 1
             OutlineUpdater.ResetSelection()
             ' Runs after the saved layout is restored, so the form cannot grow past that size.
@@ -22,14 +22,14 @@ Partial Public NotInheritable Class OddsRatioFrm
             ResultsPanel.Dock = DockStyle.None
             ResultsPanel.Size = ChartPanel.Size
             ' Half the leftover width, e.g. (500 - 100) / 2 = 200; CInt rounds .5 to even.
-            GetPanelBlueBorder26().Width = CInt((GetPanelBlueBorder24().Width - GetPanelNC33().Width) / 2)
-            GetPanelBlueBorder44().Width = GetPanelBlueBorder26().Width
+            PanelBlueBorder26.Width = CInt((PanelBlueBorder24.Width - PanelNC33.Width) / 2)
+            PanelBlueBorder44.Width = PanelBlueBorder26.Width
             _isLoaded = True
         End If
         _isInitialized = True
     End Sub
     Private Sub OnFormClosing(d As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ImageFactory.SaveFormLayout(Me, GetTabControlNC07().SelectedIndex)
+        ImageFactory.SaveFormLayout(Me, TabControlNC07.SelectedIndex)
         _isInitialized = False
     End Sub
     Private Sub OnFormClosed(d As Object, e As FormClosedEventArgs) Handles Me.FormClosed

@@ -68,12 +68,12 @@ Namespace ZENDEZO
         ''' result label. CType throws if a getter returns something other than a Label.
         ''' </summary>
         Private Sub SetLabelTexts(label48Text As String, label47Text As String, label37Text As String, label39Text As String, label40Text As String, resultText As String)
-            CType(GetLabelNC48(), Label).Text = label48Text
-            CType(GetLabelNC47(), Label).Text = label47Text
-            CType(GetLabelNC37(), Label).Text = label37Text
-            CType(GetLabelNC39(), Label).Text = label39Text
-            CType(GetLabelNC40(), Label).Text = label40Text
-            CType(get_ResultLabel(), Label).Text = resultText
+            CType(LabelNC48, Label).Text = label48Text
+            CType(LabelNC47, Label).Text = label47Text
+            CType(LabelNC37, Label).Text = label37Text
+            CType(LabelNC39, Label).Text = label39Text
+            CType(LabelNC40, Label).Text = label40Text
+            CType(ResultLabel, Label).Text = resultText
         End Sub
 
     End Class

@@ -20,40 +20,40 @@ Partial Public NotInheritable Class OddsRatioFrm
         Select Case _selectedCalculation
 
             Case CalculationType.ExampleOne
-                _proportionOne = SpecialFunctions.ParseDouble(GetTextBoxNC49().Text)
-                _proportionTwo = SpecialFunctions.ParseDouble(get_SecondTextBox().Text)
+                _proportionOne = SpecialFunctions.ParseDouble(TextBoxNC49.Text)
+                _proportionTwo = SpecialFunctions.ParseDouble(SecondTextBox.Text)
 
             Case CalculationType.ExampleTwo
-                _proportionTwo = SpecialFunctions.ParseDouble(GetTextBoxNC49().Text)
-                _proportionDifference = SpecialFunctions.ParseDouble(get_SecondTextBox().Text)
+                _proportionTwo = SpecialFunctions.ParseDouble(TextBoxNC49.Text)
+                _proportionDifference = SpecialFunctions.ParseDouble(SecondTextBox.Text)
 
             Case CalculationType.ExampleThree
-                _proportionTwo = SpecialFunctions.ParseDouble(GetTextBoxNC49().Text)
-                _relativeRisk = SpecialFunctions.ParseDouble(get_SecondTextBox().Text)
+                _proportionTwo = SpecialFunctions.ParseDouble(TextBoxNC49.Text)
+                _relativeRisk = SpecialFunctions.ParseDouble(SecondTextBox.Text)
 
             Case CalculationType.ExampleFour
-                _proportionTwo = SpecialFunctions.ParseDouble(GetTextBoxNC49().Text)
-                _oddsRatio = SpecialFunctions.ParseDouble(get_SecondTextBox().Text)
+                _proportionTwo = SpecialFunctions.ParseDouble(TextBoxNC49.Text)
+                _oddsRatio = SpecialFunctions.ParseDouble(SecondTextBox.Text)
 
             Case CalculationType.ExampleFive
-                _proportionTwo = SpecialFunctions.ParseDouble(GetTextBoxNC49().Text)
-                _logOddsRatio = SpecialFunctions.ParseDouble(get_SecondTextBox().Text)
+                _proportionTwo = SpecialFunctions.ParseDouble(TextBoxNC49.Text)
+                _logOddsRatio = SpecialFunctions.ParseDouble(SecondTextBox.Text)
 
             Case CalculationType.ExampleSix
-                _proportionOne = SpecialFunctions.ParseDouble(GetTextBoxNC49().Text)
-                _proportionDifference = SpecialFunctions.ParseDouble(get_SecondTextBox().Text)
+                _proportionOne = SpecialFunctions.ParseDouble(TextBoxNC49.Text)
+                _proportionDifference = SpecialFunctions.ParseDouble(SecondTextBox.Text)
 
             Case CalculationType.ExampleSeven
-                _proportionOne = SpecialFunctions.ParseDouble(GetTextBoxNC49().Text)
-                _relativeRisk = SpecialFunctions.ParseDouble(get_SecondTextBox().Text)
+                _proportionOne = SpecialFunctions.ParseDouble(TextBoxNC49.Text)
+                _relativeRisk = SpecialFunctions.ParseDouble(SecondTextBox.Text)
 
             Case CalculationType.ExampleEight
-                _proportionOne = SpecialFunctions.ParseDouble(GetTextBoxNC49().Text)
-                _oddsRatio = SpecialFunctions.ParseDouble(get_SecondTextBox().Text)
+                _proportionOne = SpecialFunctions.ParseDouble(TextBoxNC49.Text)
+                _oddsRatio = SpecialFunctions.ParseDouble(SecondTextBox.Text)
 
             Case CalculationType.ExampleNine
-                _proportionOne = SpecialFunctions.ParseDouble(GetTextBoxNC49().Text)
-                _logOddsRatio = SpecialFunctions.ParseDouble(get_SecondTextBox().Text)
+                _proportionOne = SpecialFunctions.ParseDouble(TextBoxNC49.Text)
+                _logOddsRatio = SpecialFunctions.ParseDouble(SecondTextBox.Text)
 
         End Select
 

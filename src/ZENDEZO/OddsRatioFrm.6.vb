@@ -35,10 +35,10 @@ Partial Public NotInheritable Class OddsRatioFrm
     ''' </summary>
     Private Sub ShowOddsRatioResults(ByVal PValue As Double, ByVal OR1 As Double, ByVal LCLOR As Double, ByVal UCLOR As Double)
 
-        GetTextBoxNC42().Text = If(PValue <> -1.7E+308, Format(PValue, _resultText), "")
+        TextBoxNC42.Text = If(PValue <> -1.7E+308, Format(PValue, _resultText), "")
 
-        GetTextBoxNC41().Text = If(OR1 = -1.7E+308, "", Format(OR1, _resultText))
-        GetTextBoxNC38().Text = If(LCLOR = -1.7E+308, "", Format(LCLOR, _resultText))
+        TextBoxNC41.Text = If(OR1 = -1.7E+308, "", Format(OR1, _resultText))
+        TextBoxNC38.Text = If(LCLOR = -1.7E+308, "", Format(LCLOR, _resultText))
         ResultTextBox.Text = If(UCLOR = -1.7E+308, "", Format(UCLOR, _resultText))
 
 
@@ -50,7 +50,7 @@ Partial Public NotInheritable Class OddsRatioFrm
     ''' </summary>
     Private Sub ShowEstimateAndLimit(ByVal PValue As Double, ByVal OR1 As Double)
 
-        GetTextBoxNC49().Text = If(PValue <> -1.7E+308, Format(PValue, _resultText), "")
+        TextBoxNC49.Text = If(PValue <> -1.7E+308, Format(PValue, _resultText), "")
 
         SecondTextBox.Text = If(OR1 = -1.7E+308, "", Format(OR1, _resultText))
 

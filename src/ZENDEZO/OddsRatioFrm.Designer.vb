@@ -7,6 +7,11 @@ Partial Class OddsRatioFrm
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me._mainTabs = New RenlevoControls.TabControlNC()
+        Me.PanelFormBack1 = New RENLEVO1.PanelFormBack()
+        Me.TabPage1 = New System.Windows.Forms.TabPage()
+        Me.TabPage2 = New System.Windows.Forms.TabPage()
+        Me.TextBoxNC49 = New RenlevoControls.TextBoxNC()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(OddsRatioFrm))
         Me.PanelFormBack01 = New RenlevoControls.PanelFormBack()
         Me.ChartPanel = New RenlevoControls.PanelNC()
@@ -917,6 +922,31 @@ Partial Class OddsRatioFrm
         Me.HeadingUnderlinePanel.PerformLayout()
         Me.PanelNC02.ResumeLayout(False)
         Me.ContentPanel.ResumeLayout(False)
+        '
+        '_mainTabs
+        '
+        Me._mainTabs.Name = "_mainTabs"
+        Me.Controls.Add(Me._mainTabs)
+        '
+        'PanelFormBack1
+        '
+        Me.PanelFormBack1.Name = "PanelFormBack1"
+        Me.Controls.Add(Me.PanelFormBack1)
+        '
+        'TabPage1
+        '
+        Me.TabPage1.Name = "TabPage1"
+        Me._mainTabs.Controls.Add(Me.TabPage1)
+        '
+        'TabPage2
+        '
+        Me.TabPage2.Name = "TabPage2"
+        Me._mainTabs.Controls.Add(Me.TabPage2)
+        '
+        'TextBoxNC49
+        '
+        Me.TextBoxNC49.Name = "TextBoxNC49"
+        Me.Controls.Add(Me.TextBoxNC49)
         Me.ResumeLayout(False)
 
     End Sub
@@ -995,5 +1025,7 @@ Partial Class OddsRatioFrm
     Friend WithEvents CloseButton As RenlevoControls.ButtonOrange
     Friend WithEvents InfoToolTip As RenlevoControls.ToolTipNC
 
+
+    Friend WithEvents TextBoxNC49 As RenlevoControls.TextBoxNC
 End Class
 End Namespace
