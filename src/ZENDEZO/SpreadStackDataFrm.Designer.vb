@@ -23,6 +23,7 @@ Partial Class SpreadStackDataFrm
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+
         Me.CloseButton = New RenlevoControls.ButtonNC()
         Me.ApplyButton = New RenlevoControls.ButtonNC()
         Me.FormBackPanel = New RenlevoControls.PanelFormBack()
@@ -608,6 +609,7 @@ Partial Class SpreadStackDataFrm
         Me.ExColByColPanel.ResumeLayout(False)
         Me.ExColByColPanel.PerformLayout()
         Me.ButtonPanel.ResumeLayout(False)
+
         Me.ResumeLayout(False)
 
     End Sub
