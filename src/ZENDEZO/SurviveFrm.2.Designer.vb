@@ -7,6 +7,12 @@ Partial Class SurviveFrm
 	'Do not modify it using the code editor.
 	<System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.Btn_AddtoFav = New RenlevoControls.ButtonOrange()
+        Me.Btn_Help = New RenlevoControls.ButtonOrange()
+        Me.ToolTipNC1 = New RenlevoControls.ToolTipNC()
+        Me.NcTextBoxSixteen = New RenlevoControls.TextBoxNC()
+        Me.NcTextBoxSeventeen = New RenlevoControls.TextBoxNC()
+        Me.NcTextBoxEighteen = New RenlevoControls.TextBoxNC()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(SurviveFrm))
         Me.FormBackPanel = New RenlevoControls.PanelFormBack()
         Me.MainSplitContainer = New System.Windows.Forms.SplitContainer()
@@ -916,6 +922,31 @@ Partial Class SurviveFrm
         Me.PanelLastContactInfoBack.ResumeLayout(False)
         Me.NcPanelOne.ResumeLayout(False)
         Me.PanelStudyHelp.ResumeLayout(False)
+        '
+        'Btn_AddtoFav
+        '
+        Me.Btn_AddtoFav.Name = "Btn_AddtoFav"
+        Me.Controls.Add(Me.Btn_AddtoFav)
+        '
+        'Btn_Help
+        '
+        Me.Btn_Help.Name = "Btn_Help"
+        Me.Controls.Add(Me.Btn_Help)
+        '
+        'NcTextBoxSixteen
+        '
+        Me.NcTextBoxSixteen.Name = "NcTextBoxSixteen"
+        Me.Controls.Add(Me.NcTextBoxSixteen)
+        '
+        'NcTextBoxSeventeen
+        '
+        Me.NcTextBoxSeventeen.Name = "NcTextBoxSeventeen"
+        Me.Controls.Add(Me.NcTextBoxSeventeen)
+        '
+        'NcTextBoxEighteen
+        '
+        Me.NcTextBoxEighteen.Name = "NcTextBoxEighteen"
+        Me.Controls.Add(Me.NcTextBoxEighteen)
         Me.ResumeLayout(False)
 
     End Sub

@@ -109,5 +109,9 @@ Partial Public NotInheritable Class SurviveFrm
     Private _survivalMode As SurvFrmType
     Private _isSaving As Boolean
     Friend _isModified As Boolean
+
+    Friend WithEvents NcTextBoxSixteen As RenlevoControls.TextBoxNC
+    Friend WithEvents NcTextBoxSeventeen As RenlevoControls.TextBoxNC
+    Friend WithEvents NcTextBoxEighteen As RenlevoControls.TextBoxNC
 End Class
 End Namespace

@@ -28,7 +28,7 @@ Partial Public NotInheritable Class SurviveFrm
             Btn_AddtoFav.Image = Reporting.ImageFactory.ReduceImage(Reporting.ImageResources.Procs_Favorites_Add, 0.9, True)
 
 
-            Reporting.ImageFactory.SetTabHelpTxt(Me, 762, 815, 539, 815, GetNcTabControl().SelectedIndex, 0)
+            Reporting.ImageFactory.SetTabHelpTxt(Me, 762, 815, 539, 815, NcTabControl.SelectedIndex, 0)
             Tab_Selected()
 
             Reporting.StyleMapper.AttachHoverHandlers(Me, Reporting.StyleMapper.ControlPosition.Primary)
@@ -41,21 +41,21 @@ Partial Public NotInheritable Class SurviveFrm
             Reporting.OutlineUpdater.ResetSelection()
 
             '-----------------------------------
-            _selectedIndex = Reporting.ImageFactory.ucw(GetMainSplitContainer().SplitterDistance)
+            _selectedIndex = Reporting.ImageFactory.ucw(MainSplitContainer.SplitterDistance)
             ' _selectedIndex is the starting distance and is also the upper bound enforced in
             ' SplitterMoved.
             _activeTabIndex = _selectedIndex
 
-            GetMainSplitContainer().SplitterDistance = _selectedIndex
+            MainSplitContainer.SplitterDistance = _selectedIndex
 
-            GetMainSplitContainer().IsSplitterFixed = False
+            MainSplitContainer.IsSplitterFixed = False
             _lastSelectedRow = Me.Height
 
-            GetNcTabControl().MinimumSize = New System.Drawing.Size(Reporting.ImageFactory.ucw(498), Reporting.ImageFactory.[Get](680))
+            NcTabControl.MinimumSize = New System.Drawing.Size(Reporting.ImageFactory.ucw(498), Reporting.ImageFactory.[Get](680))
             ' Once docking is off, the tab control no longer fills the panel by itself, so Resize
             ' must set its size to the panel's inner area.
-            GetNcTabControl().Dock = System.Windows.Forms.DockStyle.None
-            GetNcTabControl().Height = GetNcPanelThree().Height - GetNcPanelThree().Padding.Top - GetNcPanelThree().Padding.Bottom
+            NcTabControl.Dock = System.Windows.Forms.DockStyle.None
+            NcTabControl.Height = NcPanelThree.Height - NcPanelThree.Padding.Top - NcPanelThree.Padding.Bottom
 
             _isLoaded = True
 
@@ -69,7 +69,7 @@ Partial Public NotInheritable Class SurviveFrm
 
         ' The size is recorded while the form and its tab control still exist, before closing
         ' completes.
-        Reporting.ImageFactory.UcwHeightWidthRecord(Me, GetNcTabControl().SelectedIndex)
+        Reporting.ImageFactory.UcwHeightWidthRecord(Me, NcTabControl.SelectedIndex)
 
         _isModified = False
 
@@ -84,13 +84,13 @@ Partial Public NotInheritable Class SurviveFrm
 
     Private Sub SurviveFrm_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
 
-        Dim mainSplit As System.Windows.Forms.SplitContainer = GetMainSplitContainer()
+        Dim mainSplit As System.Windows.Forms.SplitContainer = MainSplitContainer
         Reporting.ChartHelpers.SetSplitPanelCollapse(_activeTabIndex, mainSplit)
-        SetMainSplitContainer(mainSplit)
+        MainSplitContainer = mainSplit
 
-        GetNcTabControl().Height = GetNcPanelThree().Height - GetNcPanelThree().Padding.Top - GetNcPanelThree().Padding.Bottom
-        GetNcTabControl().Width = GetNcPanelThree().Width - GetNcPanelThree().Padding.Left - GetNcPanelThree().Padding.Right
-        GetNcTabControl().Refresh()
+        NcTabControl.Height = NcPanelThree.Height - NcPanelThree.Padding.Top - NcPanelThree.Padding.Bottom
+        NcTabControl.Width = NcPanelThree.Width - NcPanelThree.Padding.Left - NcPanelThree.Padding.Right
+        NcTabControl.Refresh()
 
     End Sub
 
@@ -161,20 +161,20 @@ Partial Public NotInheritable Class SurviveFrm
         If _isLoaded Then
 
             ' The splitter may never open wider than the distance it had at load.
-            If GetMainSplitContainer().SplitterDistance > _selectedIndex Then
-                GetMainSplitContainer().SplitterDistance = _selectedIndex
+            If MainSplitContainer.SplitterDistance > _selectedIndex Then
+                MainSplitContainer.SplitterDistance = _selectedIndex
             End If
 
             ' _activeTabIndex keeps the last splitter distance, which Resize reuses to recompute
             ' the collapse state.
-            _activeTabIndex = GetMainSplitContainer().SplitterDistance
+            _activeTabIndex = MainSplitContainer.SplitterDistance
 
-            Dim mainSplit As System.Windows.Forms.SplitContainer = GetMainSplitContainer()
+            Dim mainSplit As System.Windows.Forms.SplitContainer = MainSplitContainer
             Reporting.ChartHelpers.SetSplitPanelCollapse(_activeTabIndex, mainSplit)
-            SetMainSplitContainer(mainSplit)
+            MainSplitContainer = mainSplit
 
-            GetNcTabControl().Width = GetNcPanelThree().Width - GetNcPanelThree().Padding.Left - GetNcPanelThree().Padding.Right
-            GetNcTabControl().Refresh()
+            NcTabControl.Width = NcPanelThree.Width - NcPanelThree.Padding.Left - NcPanelThree.Padding.Right
+            NcTabControl.Refresh()
 
         End If
 

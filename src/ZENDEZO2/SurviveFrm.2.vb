@@ -24,26 +24,26 @@ Partial Public NotInheritable Class SurviveFrm
         ReDim _textBoxes(17)
         ' The array index, not the control name, decides which field each box holds. Indices 0 to
         ' 12 belong to category 1 and 13 to 17 to category 2.
-        _textBoxes(0) = GetNcTextBoxEight()
-        _textBoxes(1) = GetNcTextBoxSix()
-        _textBoxes(2) = GetNcTextBoxTwelve()
-        _textBoxes(3) = GetNcTextBoxOne()
-        _textBoxes(4) = GetNcTextBoxNine()
-        _textBoxes(5) = GetNcTextBoxThirteen()
-        _textBoxes(6) = GetNcTextBoxSeven()
-        _textBoxes(7) = GetNcTextBoxTwo()
-        _textBoxes(8) = GetNcTextBoxFive()
-        _textBoxes(9) = GetNcTextBoxFour()
-        _textBoxes(10) = GetNcTextBoxThree()
-        _textBoxes(11) = GetNcTextBoxTen()
-        _textBoxes(12) = GetNcTextBoxEleven()
+        _textBoxes(0) = NcTextBoxEight
+        _textBoxes(1) = NcTextBoxSix
+        _textBoxes(2) = NcTextBoxTwelve
+        _textBoxes(3) = NcTextBoxOne
+        _textBoxes(4) = NcTextBoxNine
+        _textBoxes(5) = NcTextBoxThirteen
+        _textBoxes(6) = NcTextBoxSeven
+        _textBoxes(7) = NcTextBoxTwo
+        _textBoxes(8) = NcTextBoxFive
+        _textBoxes(9) = NcTextBoxFour
+        _textBoxes(10) = NcTextBoxThree
+        _textBoxes(11) = NcTextBoxTen
+        _textBoxes(12) = NcTextBoxEleven
 
         ' Define the remaining input textboxes
-        _textBoxes(13) = GetNcTextBoxSixteen()
-        _textBoxes(14) = GetNcTextBoxFifteen()
-        _textBoxes(15) = GetNcTextBoxFourteen()
-        _textBoxes(16) = GetNcTextBoxSeventeen()
-        _textBoxes(17) = GetNcTextBoxEighteen()
+        _textBoxes(13) = NcTextBoxSixteen
+        _textBoxes(14) = NcTextBoxFifteen
+        _textBoxes(15) = NcTextBoxFourteen
+        _textBoxes(16) = NcTextBoxSeventeen
+        _textBoxes(17) = NcTextBoxEighteen
 
         ' Initialize the parameters
         InitPar(1)
