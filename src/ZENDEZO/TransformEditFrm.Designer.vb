@@ -8,48 +8,7 @@ Partial Class TransformEditFrm
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.Panel1 = New RenlevoControls.PanelNC()
-        Me.Btn_Cancel = New RenlevoControls.ButtonNC()
-        Me.Btn_OK = New RenlevoControls.ButtonNC()
-        Me.PanelBlueBorder1 = New RenlevoControls.PanelBlueBorder()
-        Me.PanelNC2 = New RenlevoControls.PanelNC()
-        Me.PanelFormBack1 = New RenlevoControls.PanelFormBack()
-        Me.FunctionCatBox = New RenlevoControls.ComboBoxNC()
-        Me.LabelNC1 = New RenlevoControls.LabelNC()
-        Me.Btn_InsertFunction = New RenlevoControls.ButtonNC()
-        Me.CB_Sorted = New RenlevoControls.CheckBoxNC()
-        Me.LabelNC2 = New RenlevoControls.LabelNC()
-        Me.RTB_Formula = New System.Windows.Forms.RichTextBox()
-        Me.VariablesListBox = New RenlevoControls.ListBoxNC()
-        Me.FunctionsListBox = New RenlevoControls.ListBoxNC()
-        Me.Btn_InsertVariable = New RenlevoControls.ButtonNC()
-        Me.LabelNC3 = New RenlevoControls.LabelNC()
-        Me.Btn_Clear = New RenlevoControls.ButtonNC()
-        Me.PanelBlueBorder2 = New RenlevoControls.PanelBlueBorder()
-        Me.Btn_Reset = New RenlevoControls.ButtonNC()
-        Me.Panel_Help = New RenlevoControls.PanelNC()
-        Me.Btn_Help = New RenlevoControls.ButtonOrange()
-        Me.Panel_FunctionNotes = New RenlevoControls.PanelBlueBorder()
-        Me.PanelNC6 = New RenlevoControls.PanelNC()
-        Me.RichTextBox_Formulas = New System.Windows.Forms.RichTextBox()
-        Me.PanelCurvedNC3 = New RenlevoControls.PanelCurvedNC()
-        Me.PanelCurvedNC2 = New RenlevoControls.PanelCurvedNC()
-        Me.PanelNC4 = New RenlevoControls.PanelNC()
-        Me.Label_Title = New RenlevoControls.LabelNC()
-        Me.LabelNC8 = New RenlevoControls.LabelNC()
-        Me.Btn_IfThenTrans = New RenlevoControls.ButtonNC()
-        Me.Btn_RenameResultVar = New RenlevoControls.ButtonNC()
-        Me.Panel_Transformation = New RenlevoControls.PanelNC()
-        Me.Panel_Title = New RenlevoControls.PanelNC()
-        Me.Btn_RecodeTrans = New RenlevoControls.ButtonNC()
-        Me.Panel_ChangeTransType = New RenlevoControls.PanelNC()
-        Me.Panel_ResultVar = New RenlevoControls.PanelNC()
-        Me.TB_ResultVar = New RenlevoControls.TextBoxNC()
-        Me.LabelNC4 = New RenlevoControls.LabelNC()
-        Me.CheckBox_TransActive = New RenlevoControls.CheckBoxNC()
         Me.SplitContainer1 = New System.Windows.Forms.SplitContainer()
-        Me.PanelBlueBorder5 = New RenlevoControls.PanelBlueBorder()
-        Me.PanelNC17 = New RenlevoControls.PanelNC()
-        Me.RichTextBox_Notes = New System.Windows.Forms.RichTextBox()
         Me.Btn_Video = New RenlevoControls.ButtonOrange()
         Me.ContextMenuStrip_Formula = New System.Windows.Forms.ContextMenuStrip()
         Me.RedoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -57,49 +16,10 @@ Partial Class TransformEditFrm
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
         Me.CutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.CopyToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.PasteToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.DeleteToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripSeparator()
         Me.SelectAllToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me._mainPanel = New RenlevoControls.PanelNC()
-        Me._cancelButton = New RenlevoControls.ButtonNC()
-        Me._okButton = New RenlevoControls.ButtonNC()
-        Me._blueBorderPanel = New RenlevoControls.PanelBlueBorder()
-        Me._secondaryPanel = New RenlevoControls.PanelNC()
-        Me._functionCategoryBox = New RenlevoControls.ComboBoxNC()
-        Me._functionCategoryLabel = New RenlevoControls.LabelNC()
-        Me._insertFunctionButton = New RenlevoControls.ButtonNC()
-        Me._sortedCheckBox = New RenlevoControls.CheckBoxNC()
-        Me._formulaLabel = New RenlevoControls.LabelNC()
-        Me._formulaTextBox = New System.Windows.Forms.RichTextBox()
-        Me._insertVariableButton = New RenlevoControls.ButtonNC()
-        Me._variablesLabel = New RenlevoControls.LabelNC()
-        Me._clearButton = New RenlevoControls.ButtonNC()
-        Me._formulaBorderPanel = New RenlevoControls.PanelBlueBorder()
-        Me._helpPanel = New RenlevoControls.PanelNC()
-        Me._helpButton = New RenlevoControls.ButtonOrange()
-        Me._functionNotesPanel = New RenlevoControls.PanelBlueBorder()
-        Me._notesPanel = New RenlevoControls.PanelNC()
-        Me._formulasTextBox = New System.Windows.Forms.RichTextBox()
-        Me._formulasCurvedPanel = New RenlevoControls.PanelCurvedNC()
-        Me._functionsCurvedPanel = New RenlevoControls.PanelCurvedNC()
-        Me._buttonsPanel = New RenlevoControls.PanelNC()
-        Me._notesLabel = New RenlevoControls.LabelNC()
-        Me._ifThenTransButton = New RenlevoControls.ButtonNC()
-        Me._renameResultVarButton = New RenlevoControls.ButtonNC()
-        Me._transformationPanel = New RenlevoControls.PanelNC()
-        Me._titlePanel = New RenlevoControls.PanelNC()
-        Me._recodeTransButton = New RenlevoControls.ButtonNC()
-        Me._changeTransTypePanel = New RenlevoControls.PanelNC()
-        Me._resultVarPanel = New RenlevoControls.PanelNC()
-        Me._resultVarTextBox = New RenlevoControls.TextBoxNC()
-        Me._resultVarLabel = New RenlevoControls.LabelNC()
-        Me._transActiveCheckBox = New RenlevoControls.CheckBoxNC()
-        Me._splitContainer = New System.Windows.Forms.SplitContainer()
-        Me._transBorderPanel = New RenlevoControls.PanelBlueBorder()
-        Me._sidebarPanel = New RenlevoControls.PanelNC()
         Me.CheckBox_Missing = New RenlevoControls.CheckBoxNC()
-        Me.cTextBox_Value = New RenlevoControls.TextBoxNC()
+        Me.cTextBox_Value = New System.Windows.Forms.RichTextBox()
         Me.Label_ParameterNameTag = New RenlevoControls.LabelNC()
         Me.Label_ParameterName = New RenlevoControls.LabelNC()
         Me.ListBox_Variables = New RenlevoControls.ListBoxNC()
@@ -840,215 +760,10 @@ Partial Class TransformEditFrm
         Me.Panel1.Name = "Panel1"
         Me.Controls.Add(Me.Panel1)
         '
-        'Btn_Cancel
-        '
-        Me.Btn_Cancel.Name = "Btn_Cancel"
-        Me.Controls.Add(Me.Btn_Cancel)
-        '
-        'Btn_OK
-        '
-        Me.Btn_OK.Name = "Btn_OK"
-        Me.Controls.Add(Me.Btn_OK)
-        '
-        'PanelBlueBorder1
-        '
-        Me.PanelBlueBorder1.Name = "PanelBlueBorder1"
-        Me.Controls.Add(Me.PanelBlueBorder1)
-        '
-        'PanelNC2
-        '
-        Me.PanelNC2.Name = "PanelNC2"
-        Me.Controls.Add(Me.PanelNC2)
-        '
-        'PanelFormBack1
-        '
-        Me.PanelFormBack1.Name = "PanelFormBack1"
-        Me.Controls.Add(Me.PanelFormBack1)
-        '
-        'FunctionCatBox
-        '
-        Me.FunctionCatBox.Name = "FunctionCatBox"
-        Me.Controls.Add(Me.FunctionCatBox)
-        '
-        'LabelNC1
-        '
-        Me.LabelNC1.Name = "LabelNC1"
-        Me.Controls.Add(Me.LabelNC1)
-        '
-        'Btn_InsertFunction
-        '
-        Me.Btn_InsertFunction.Name = "Btn_InsertFunction"
-        Me.Controls.Add(Me.Btn_InsertFunction)
-        '
-        'CB_Sorted
-        '
-        Me.CB_Sorted.Name = "CB_Sorted"
-        Me.Controls.Add(Me.CB_Sorted)
-        '
-        'LabelNC2
-        '
-        Me.LabelNC2.Name = "LabelNC2"
-        Me.Controls.Add(Me.LabelNC2)
-        '
-        'RTB_Formula
-        '
-        Me.RTB_Formula.Name = "RTB_Formula"
-        Me.Controls.Add(Me.RTB_Formula)
-        '
-        'VariablesListBox
-        '
-        Me.VariablesListBox.Name = "VariablesListBox"
-        Me.Controls.Add(Me.VariablesListBox)
-        '
-        'FunctionsListBox
-        '
-        Me.FunctionsListBox.Name = "FunctionsListBox"
-        Me.Controls.Add(Me.FunctionsListBox)
-        '
-        'Btn_InsertVariable
-        '
-        Me.Btn_InsertVariable.Name = "Btn_InsertVariable"
-        Me.Controls.Add(Me.Btn_InsertVariable)
-        '
-        'LabelNC3
-        '
-        Me.LabelNC3.Name = "LabelNC3"
-        Me.Controls.Add(Me.LabelNC3)
-        '
-        'Btn_Clear
-        '
-        Me.Btn_Clear.Name = "Btn_Clear"
-        Me.Controls.Add(Me.Btn_Clear)
-        '
-        'PanelBlueBorder2
-        '
-        Me.PanelBlueBorder2.Name = "PanelBlueBorder2"
-        Me.Controls.Add(Me.PanelBlueBorder2)
-        '
-        'Btn_Reset
-        '
-        Me.Btn_Reset.Name = "Btn_Reset"
-        Me.Controls.Add(Me.Btn_Reset)
-        '
-        'Panel_Help
-        '
-        Me.Panel_Help.Name = "Panel_Help"
-        Me.Controls.Add(Me.Panel_Help)
-        '
-        'Btn_Help
-        '
-        Me.Btn_Help.Name = "Btn_Help"
-        Me.Controls.Add(Me.Btn_Help)
-        '
-        'Panel_FunctionNotes
-        '
-        Me.Panel_FunctionNotes.Name = "Panel_FunctionNotes"
-        Me.Controls.Add(Me.Panel_FunctionNotes)
-        '
-        'PanelNC6
-        '
-        Me.PanelNC6.Name = "PanelNC6"
-        Me.Controls.Add(Me.PanelNC6)
-        '
-        'RichTextBox_Formulas
-        '
-        Me.RichTextBox_Formulas.Name = "RichTextBox_Formulas"
-        Me.Controls.Add(Me.RichTextBox_Formulas)
-        '
-        'PanelCurvedNC3
-        '
-        Me.PanelCurvedNC3.Name = "PanelCurvedNC3"
-        Me.Controls.Add(Me.PanelCurvedNC3)
-        '
-        'PanelCurvedNC2
-        '
-        Me.PanelCurvedNC2.Name = "PanelCurvedNC2"
-        Me.Controls.Add(Me.PanelCurvedNC2)
-        '
-        'PanelNC4
-        '
-        Me.PanelNC4.Name = "PanelNC4"
-        Me.Controls.Add(Me.PanelNC4)
-        '
-        'Label_Title
-        '
-        Me.Label_Title.Name = "Label_Title"
-        Me.Controls.Add(Me.Label_Title)
-        '
-        'LabelNC8
-        '
-        Me.LabelNC8.Name = "LabelNC8"
-        Me.Controls.Add(Me.LabelNC8)
-        '
-        'Btn_IfThenTrans
-        '
-        Me.Btn_IfThenTrans.Name = "Btn_IfThenTrans"
-        Me.Controls.Add(Me.Btn_IfThenTrans)
-        '
-        'Btn_RenameResultVar
-        '
-        Me.Btn_RenameResultVar.Name = "Btn_RenameResultVar"
-        Me.Controls.Add(Me.Btn_RenameResultVar)
-        '
-        'Panel_Transformation
-        '
-        Me.Panel_Transformation.Name = "Panel_Transformation"
-        Me.Controls.Add(Me.Panel_Transformation)
-        '
-        'Panel_Title
-        '
-        Me.Panel_Title.Name = "Panel_Title"
-        Me.Controls.Add(Me.Panel_Title)
-        '
-        'Btn_RecodeTrans
-        '
-        Me.Btn_RecodeTrans.Name = "Btn_RecodeTrans"
-        Me.Controls.Add(Me.Btn_RecodeTrans)
-        '
-        'Panel_ChangeTransType
-        '
-        Me.Panel_ChangeTransType.Name = "Panel_ChangeTransType"
-        Me.Controls.Add(Me.Panel_ChangeTransType)
-        '
-        'Panel_ResultVar
-        '
-        Me.Panel_ResultVar.Name = "Panel_ResultVar"
-        Me.Controls.Add(Me.Panel_ResultVar)
-        '
-        'TB_ResultVar
-        '
-        Me.TB_ResultVar.Name = "TB_ResultVar"
-        Me.Controls.Add(Me.TB_ResultVar)
-        '
-        'LabelNC4
-        '
-        Me.LabelNC4.Name = "LabelNC4"
-        Me.Controls.Add(Me.LabelNC4)
-        '
-        'CheckBox_TransActive
-        '
-        Me.CheckBox_TransActive.Name = "CheckBox_TransActive"
-        Me.Controls.Add(Me.CheckBox_TransActive)
-        '
         'SplitContainer1
         '
         Me.SplitContainer1.Name = "SplitContainer1"
         Me.Controls.Add(Me.SplitContainer1)
-        '
-        'PanelBlueBorder5
-        '
-        Me.PanelBlueBorder5.Name = "PanelBlueBorder5"
-        Me.Controls.Add(Me.PanelBlueBorder5)
-        '
-        'PanelNC17
-        '
-        Me.PanelNC17.Name = "PanelNC17"
-        Me.Controls.Add(Me.PanelNC17)
-        '
-        'RichTextBox_Notes
-        '
-        Me.RichTextBox_Notes.Name = "RichTextBox_Notes"
-        Me.Controls.Add(Me.RichTextBox_Notes)
         '
         'Btn_Video
         '
@@ -1084,225 +799,24 @@ Partial Class TransformEditFrm
         Me.ContextMenuStrip_Formula.Items.Add(Me.CopyToolStripMenuItem)
         Me.CopyToolStripMenuItem.Name = "CopyToolStripMenuItem"
         '
-        'PasteToolStripMenuItem
-        '
-        Me.ContextMenuStrip_Formula.Items.Add(Me.PasteToolStripMenuItem)
-        Me.PasteToolStripMenuItem.Name = "PasteToolStripMenuItem"
-        '
         'DeleteToolStripMenuItem
         '
         Me.ContextMenuStrip_Formula.Items.Add(Me.DeleteToolStripMenuItem)
         Me.DeleteToolStripMenuItem.Name = "DeleteToolStripMenuItem"
-        '
-        'ToolStripMenuItem1
-        '
-        Me.ContextMenuStrip_Formula.Items.Add(Me.ToolStripMenuItem1)
-        Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
         '
         'SelectAllToolStripMenuItem
         '
         Me.ContextMenuStrip_Formula.Items.Add(Me.SelectAllToolStripMenuItem)
         Me.SelectAllToolStripMenuItem.Name = "SelectAllToolStripMenuItem"
         '
-        '_mainPanel
-        '
-        Me._mainPanel.Name = "_mainPanel"
-        Me.Controls.Add(Me._mainPanel)
-        '
-        '_cancelButton
-        '
-        Me._cancelButton.Name = "_cancelButton"
-        Me.Controls.Add(Me._cancelButton)
-        '
-        '_okButton
-        '
-        Me._okButton.Name = "_okButton"
-        Me.Controls.Add(Me._okButton)
-        '
-        '_blueBorderPanel
-        '
-        Me._blueBorderPanel.Name = "_blueBorderPanel"
-        Me.Controls.Add(Me._blueBorderPanel)
-        '
-        '_secondaryPanel
-        '
-        Me._secondaryPanel.Name = "_secondaryPanel"
-        Me.Controls.Add(Me._secondaryPanel)
-        '
         '
         Me.Controls.Add(Me.FormBackPanel)
-        '
-        '_functionCategoryBox
-        '
-        Me._functionCategoryBox.Name = "_functionCategoryBox"
-        Me.Controls.Add(Me._functionCategoryBox)
-        '
-        '_functionCategoryLabel
-        '
-        Me._functionCategoryLabel.Name = "_functionCategoryLabel"
-        Me.Controls.Add(Me._functionCategoryLabel)
-        '
-        '_insertFunctionButton
-        '
-        Me._insertFunctionButton.Name = "_insertFunctionButton"
-        Me.Controls.Add(Me._insertFunctionButton)
-        '
-        '_sortedCheckBox
-        '
-        Me._sortedCheckBox.Name = "_sortedCheckBox"
-        Me.Controls.Add(Me._sortedCheckBox)
-        '
-        '_formulaLabel
-        '
-        Me._formulaLabel.Name = "_formulaLabel"
-        Me.Controls.Add(Me._formulaLabel)
-        '
-        '_formulaTextBox
-        '
-        Me._formulaTextBox.Name = "_formulaTextBox"
-        Me.Controls.Add(Me._formulaTextBox)
-        '
-        '
-        Me.Controls.Add(Me.VariablesListBox)
-        '
-        '
-        Me.Controls.Add(Me.FunctionsListBox)
-        '
-        '_insertVariableButton
-        '
-        Me._insertVariableButton.Name = "_insertVariableButton"
-        Me.Controls.Add(Me._insertVariableButton)
-        '
-        '_variablesLabel
-        '
-        Me._variablesLabel.Name = "_variablesLabel"
-        Me.Controls.Add(Me._variablesLabel)
-        '
-        '_clearButton
-        '
-        Me._clearButton.Name = "_clearButton"
-        Me.Controls.Add(Me._clearButton)
-        '
-        '_formulaBorderPanel
-        '
-        Me._formulaBorderPanel.Name = "_formulaBorderPanel"
-        Me.Controls.Add(Me._formulaBorderPanel)
         '
         '
         Me.Controls.Add(Me.ResetButton)
         '
-        '_helpPanel
-        '
-        Me._helpPanel.Name = "_helpPanel"
-        Me.Controls.Add(Me._helpPanel)
-        '
-        '_helpButton
-        '
-        Me._helpButton.Name = "_helpButton"
-        Me.Controls.Add(Me._helpButton)
-        '
-        '_functionNotesPanel
-        '
-        Me._functionNotesPanel.Name = "_functionNotesPanel"
-        Me.Controls.Add(Me._functionNotesPanel)
-        '
-        '_notesPanel
-        '
-        Me._notesPanel.Name = "_notesPanel"
-        Me.Controls.Add(Me._notesPanel)
-        '
-        '_formulasTextBox
-        '
-        Me._formulasTextBox.Name = "_formulasTextBox"
-        Me.Controls.Add(Me._formulasTextBox)
-        '
-        '_formulasCurvedPanel
-        '
-        Me._formulasCurvedPanel.Name = "_formulasCurvedPanel"
-        Me.Controls.Add(Me._formulasCurvedPanel)
-        '
-        '_functionsCurvedPanel
-        '
-        Me._functionsCurvedPanel.Name = "_functionsCurvedPanel"
-        Me.Controls.Add(Me._functionsCurvedPanel)
-        '
-        '_buttonsPanel
-        '
-        Me._buttonsPanel.Name = "_buttonsPanel"
-        Me.Controls.Add(Me._buttonsPanel)
-        '
         '
         Me.Controls.Add(Me.TitleLabel)
-        '
-        '_notesLabel
-        '
-        Me._notesLabel.Name = "_notesLabel"
-        Me.Controls.Add(Me._notesLabel)
-        '
-        '_ifThenTransButton
-        '
-        Me._ifThenTransButton.Name = "_ifThenTransButton"
-        Me.Controls.Add(Me._ifThenTransButton)
-        '
-        '_renameResultVarButton
-        '
-        Me._renameResultVarButton.Name = "_renameResultVarButton"
-        Me.Controls.Add(Me._renameResultVarButton)
-        '
-        '_transformationPanel
-        '
-        Me._transformationPanel.Name = "_transformationPanel"
-        Me.Controls.Add(Me._transformationPanel)
-        '
-        '_titlePanel
-        '
-        Me._titlePanel.Name = "_titlePanel"
-        Me.Controls.Add(Me._titlePanel)
-        '
-        '_recodeTransButton
-        '
-        Me._recodeTransButton.Name = "_recodeTransButton"
-        Me.Controls.Add(Me._recodeTransButton)
-        '
-        '_changeTransTypePanel
-        '
-        Me._changeTransTypePanel.Name = "_changeTransTypePanel"
-        Me.Controls.Add(Me._changeTransTypePanel)
-        '
-        '_resultVarPanel
-        '
-        Me._resultVarPanel.Name = "_resultVarPanel"
-        Me.Controls.Add(Me._resultVarPanel)
-        '
-        '_resultVarTextBox
-        '
-        Me._resultVarTextBox.Name = "_resultVarTextBox"
-        Me.Controls.Add(Me._resultVarTextBox)
-        '
-        '_resultVarLabel
-        '
-        Me._resultVarLabel.Name = "_resultVarLabel"
-        Me.Controls.Add(Me._resultVarLabel)
-        '
-        '_transActiveCheckBox
-        '
-        Me._transActiveCheckBox.Name = "_transActiveCheckBox"
-        Me.Controls.Add(Me._transActiveCheckBox)
-        '
-        '_splitContainer
-        '
-        Me._splitContainer.Name = "_splitContainer"
-        Me.Controls.Add(Me._splitContainer)
-        '
-        '_transBorderPanel
-        '
-        Me._transBorderPanel.Name = "_transBorderPanel"
-        Me.Controls.Add(Me._transBorderPanel)
-        '
-        '_sidebarPanel
-        '
-        Me._sidebarPanel.Name = "_sidebarPanel"
-        Me.Controls.Add(Me._sidebarPanel)
         '
         'CheckBox_Missing
         '
@@ -1379,7 +893,7 @@ Partial Class TransformEditFrm
 
 
     Friend WithEvents CheckBox_Missing As RenlevoControls.CheckBoxNC
-    Friend WithEvents cTextBox_Value As RenlevoControls.TextBoxNC
+    Friend WithEvents cTextBox_Value As System.Windows.Forms.RichTextBox
     Friend WithEvents Label_ParameterNameTag As RenlevoControls.LabelNC
     Friend WithEvents Label_ParameterName As RenlevoControls.LabelNC
     Friend WithEvents ListBox_Variables As RenlevoControls.ListBoxNC
