@@ -108,8 +108,8 @@ Partial Public NotInheritable Class ValueLabelFrm
         Case AppEnums.ValueLabelSource.Descending
           ' The list box index is used directly as the index into cValueLabelLists. With no lists,
           ' or a selected index below 1, the label text is empty.
-          If AppHost.Forms.GetActiveForm()._exportOptions.cNumberValueLabels >= 1 And GetItemList().SelectedIndex >= 1 Then
-            InfoString = StringTable.ReadString(387714) & AppHost.Forms.GetActiveForm()._exportOptions.cValueLabelLists(GetItemList().SelectedIndex).Name & StringTable.ReadString(37224)
+          If AppHost.Forms.GetActiveForm()._exportOptions.cNumberValueLabels >= 1 And ItemList.SelectedIndex >= 1 Then
+            InfoString = StringTable.ReadString(387714) & AppHost.Forms.GetActiveForm()._exportOptions.cValueLabelLists(ItemList.SelectedIndex).Name & StringTable.ReadString(37224)
           Else
             InfoString = ""
           End If
@@ -117,7 +117,7 @@ Partial Public NotInheritable Class ValueLabelFrm
           If Not Trim(_filePath) = "" Then
             ' With this button checked, only the LabList part returned by SplitPath is stored, not
             ' the whole path.
-            If GetSecondRadioButton().Checked Then
+            If SecondRadioButton.Checked Then
               PathHelper.SplitPath(_filePath, FOut, LabList)
               InfoString = StringTable.ReadString(438580) & LabList & StringTable.ReadString(37224)
             Else

@@ -7,114 +7,26 @@ Partial Public NotInheritable Class ValueLabelFrm
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.Btn_Cancel = New RenlevoControls.ButtonNC()
-        Me.Btn_OK = New RenlevoControls.ButtonNC()
         Me.Context_Edit = New System.Windows.Forms.ContextMenuStrip()
-        Me.Menu_Cut = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_Copy = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_Paste = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Context_Menu_Separator1 = New System.Windows.Forms.ToolStripSeparator()
-        Me.Menu_Delete = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Context_Menu_Separator2 = New System.Windows.Forms.ToolStripSeparator()
-        Me.Menu_Undo = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_Redo = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Btn_InsertValues = New RenlevoControls.ButtonNC()
-        Me.Panel_ControlsBack = New RenlevoControls.PanelNC()
-        Me.Label_List = New RenlevoControls.LabelNC()
-        Me.Panel_VLType = New RenlevoControls.PanelNC()
-        Me.RB_NamedList = New RenlevoControls.RadioButtonNC()
-        Me.RB_List = New RenlevoControls.RadioButtonNC()
-        Me.Panel_List = New RenlevoControls.PanelNC()
-        Me.RB_File = New RenlevoControls.RadioButtonNC()
         Me.TabControlNC1 = New RenlevoControls.TabControlNC()
-        Me.Panel_NamedList = New RenlevoControls.PanelNC()
-        Me.Panel_File = New RenlevoControls.PanelNC()
-        Me.Btn_RenameVL = New RenlevoControls.ButtonNC()
-        Me.Btn_EditVL = New RenlevoControls.ButtonNC()
-        Me.Btn_NewVLList = New RenlevoControls.ButtonNC()
-        Me.Btn_DeleteVL = New RenlevoControls.ButtonNC()
-        Me.Btn_ImportVL = New RenlevoControls.ButtonNC()
-        Me.Btn_DuplicateVL = New RenlevoControls.ButtonNC()
-        Me.ListBox_VLListName = New RenlevoControls.ListBoxNC()
-        Me.Label_FilePreview = New RenlevoControls.LabelNC()
-        Me.TextBox_VLFile = New RenlevoControls.TextBoxNC()
-        Me.TextBox_VLFilePreview = New RenlevoControls.TextBoxNC()
-        Me.Btn_FileBrowse = New RenlevoControls.ButtonNC()
         Me.HeadingUnderline1 = New RenlevoControls.HeadingUnderline()
-        Me.Btn_EditVLFile = New RenlevoControls.ButtonNC()
-        Me.Btn_SaveAsList = New RenlevoControls.ButtonNC()
-        Me.LabelNC5 = New RenlevoControls.LabelNC()
         Me.LabelNC4 = New RenlevoControls.LabelNC()
         Me.HeadingUnderline3 = New RenlevoControls.HeadingUnderline()
         Me.PanelNC2 = New RenlevoControls.PanelNC()
         Me.PanelNC3 = New RenlevoControls.PanelNC()
-        Me.RB_FileStoreNamePath = New RenlevoControls.RadioButtonNC()
-        Me.RB_FileStoreNameOnly = New RenlevoControls.RadioButtonNC()
         Me.PanelNC1 = New RenlevoControls.PanelNC()
         Me.HeadingUnderline2 = New RenlevoControls.HeadingUnderline()
         Me.PanelNC4 = New RenlevoControls.PanelNC()
-        Me.Panel_Title = New RenlevoControls.PanelNC()
-        Me.Label_Title = New RenlevoControls.LabelNC()
-        Me.LabelNC6 = New RenlevoControls.LabelNC()
         Me.LabelNC3 = New RenlevoControls.LabelNC()
         Me.LabelNC1 = New RenlevoControls.LabelNC()
-        Me.LabelNC7 = New RenlevoControls.LabelNC()
-        Me.LabelNC9 = New RenlevoControls.LabelNC()
-        Me.LabelNC8 = New RenlevoControls.LabelNC()
-        Me.Btn_ImportList = New RenlevoControls.ButtonNC()
-        Me.Panel_ListButtons = New RenlevoControls.PanelNC()
-        Me.Btn_Video = New RenlevoControls.ButtonOrange()
         Me.panelFormBack1 = New RenlevoControls.PanelFormBack()
-        Me.navButtonsPanel = New RenlevoControls.PanelNC()
-        Me.btnCancel = New RenlevoControls.ButtonNC()
-        Me.btnOk = New RenlevoControls.ButtonNC()
         Me.panelBlueBorder1 = New RenlevoControls.PanelBlueBorder()
-        Me.panelBlueBorder2 = New RenlevoControls.PanelBlueBorder()
-        Me.fpSpread1 = New FarPoint.Win.Spread.FpSpread()
-        Me.contextEdit = New System.Windows.Forms.ContextMenuStrip()
-        Me.menuCut = New System.Windows.Forms.ToolStripMenuItem()
-        Me.menuCopy = New System.Windows.Forms.ToolStripMenuItem()
-        Me.menuPaste = New System.Windows.Forms.ToolStripMenuItem()
-        Me.contextMenuSeparator1 = New System.Windows.Forms.ToolStripSeparator()
-        Me.menuDelete = New System.Windows.Forms.ToolStripMenuItem()
-        Me.contextMenuSeparator2 = New System.Windows.Forms.ToolStripSeparator()
-        Me.menuUndo = New System.Windows.Forms.ToolStripMenuItem()
-        Me.menuRedo = New System.Windows.Forms.ToolStripMenuItem()
-        Me.btnInsertValues = New RenlevoControls.ButtonNC()
-        Me.panelControlsBack = New RenlevoControls.PanelNC()
-        Me.labelList = New RenlevoControls.LabelNC()
-        Me.panelVlType = New RenlevoControls.PanelNC()
-        Me.rbNamedList = New RenlevoControls.RadioButtonNC()
-        Me.rbList = New RenlevoControls.RadioButtonNC()
         Me.labelNc2 = New RenlevoControls.LabelNC()
-        Me.panelList = New RenlevoControls.PanelNC()
-        Me.rbFile = New RenlevoControls.RadioButtonNC()
-        Me.tabControl1 = New RenlevoControls.TabControlNC()
         Me.tabPage1 = New System.Windows.Forms.TabPage()
         Me.tabPage2 = New System.Windows.Forms.TabPage()
         Me.tabPage3 = New System.Windows.Forms.TabPage()
-        Me.panelNamedList = New RenlevoControls.PanelNC()
-        Me.panelFile = New RenlevoControls.PanelNC()
-        Me.btnRenameVl = New RenlevoControls.ButtonNC()
-        Me.btnEditVl = New RenlevoControls.ButtonNC()
-        Me.btnNewVlList = New RenlevoControls.ButtonNC()
-        Me.btnDeleteVl = New RenlevoControls.ButtonNC()
-        Me.btnImportVl = New RenlevoControls.ButtonNC()
-        Me.btnDuplicateVl = New RenlevoControls.ButtonNC()
         Me.listBoxVlListName = New RenlevoControls.ListBoxNC()
-        Me.labelFilePreview = New RenlevoControls.LabelNC()
-        Me.textBoxVlFile = New RenlevoControls.TextBoxNC()
-        Me.textBoxVlFilePreview = New RenlevoControls.TextBoxNC()
         Me.btnFileBrowse = New RenlevoControls.ButtonNC()
-        Me.btnEditVlFile = New RenlevoControls.ButtonNC()
-        Me.btnSaveAsList = New RenlevoControls.ButtonNC()
-        Me.rbFileStoreNamePath = New RenlevoControls.RadioButtonNC()
-        Me.rbFileStoreNameOnly = New RenlevoControls.RadioButtonNC()
-        Me.panelTitle = New RenlevoControls.PanelNC()
-        Me.labelTitle = New RenlevoControls.LabelNC()
-        Me.btnImportList = New RenlevoControls.ButtonNC()
-        Me.panelListButtons = New RenlevoControls.PanelNC()
-        Me.btnVideo = New RenlevoControls.ButtonOrange()
         Me._components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ValueLabelFrm))
         Me.BackPanel = New RenlevoControls.PanelFormBack()
@@ -962,189 +874,19 @@ Partial Public NotInheritable Class ValueLabelFrm
         Me.FifthPanel.PerformLayout()
         Me.ContentPanel.ResumeLayout(False)
         '
-        'Btn_Cancel
-        '
-        Me.Btn_Cancel.Name = "Btn_Cancel"
-        Me.Controls.Add(Me.Btn_Cancel)
-        '
-        'Btn_OK
-        '
-        Me.Btn_OK.Name = "Btn_OK"
-        Me.Controls.Add(Me.Btn_OK)
-        '
         'Context_Edit
         '
         Me.Context_Edit.Name = "Context_Edit"
-        '
-        'Menu_Cut
-        '
-        Me.Context_Edit.Items.Add(Me.Menu_Cut)
-        Me.Menu_Cut.Name = "Menu_Cut"
-        '
-        'Menu_Copy
-        '
-        Me.Context_Edit.Items.Add(Me.Menu_Copy)
-        Me.Menu_Copy.Name = "Menu_Copy"
-        '
-        'Menu_Paste
-        '
-        Me.Context_Edit.Items.Add(Me.Menu_Paste)
-        Me.Menu_Paste.Name = "Menu_Paste"
-        '
-        'Context_Menu_Separator1
-        '
-        Me.Context_Edit.Items.Add(Me.Context_Menu_Separator1)
-        Me.Context_Menu_Separator1.Name = "Context_Menu_Separator1"
-        '
-        'Menu_Delete
-        '
-        Me.Context_Edit.Items.Add(Me.Menu_Delete)
-        Me.Menu_Delete.Name = "Menu_Delete"
-        '
-        'Context_Menu_Separator2
-        '
-        Me.Context_Edit.Items.Add(Me.Context_Menu_Separator2)
-        Me.Context_Menu_Separator2.Name = "Context_Menu_Separator2"
-        '
-        'Menu_Undo
-        '
-        Me.Context_Edit.Items.Add(Me.Menu_Undo)
-        Me.Menu_Undo.Name = "Menu_Undo"
-        '
-        'Menu_Redo
-        '
-        Me.Context_Edit.Items.Add(Me.Menu_Redo)
-        Me.Menu_Redo.Name = "Menu_Redo"
-        '
-        'Btn_InsertValues
-        '
-        Me.Btn_InsertValues.Name = "Btn_InsertValues"
-        Me.Controls.Add(Me.Btn_InsertValues)
-        '
-        'Panel_ControlsBack
-        '
-        Me.Panel_ControlsBack.Name = "Panel_ControlsBack"
-        Me.Controls.Add(Me.Panel_ControlsBack)
-        '
-        'Label_List
-        '
-        Me.Label_List.Name = "Label_List"
-        Me.Controls.Add(Me.Label_List)
-        '
-        'Panel_VLType
-        '
-        Me.Panel_VLType.Name = "Panel_VLType"
-        Me.Controls.Add(Me.Panel_VLType)
-        '
-        'RB_NamedList
-        '
-        Me.RB_NamedList.Name = "RB_NamedList"
-        Me.Controls.Add(Me.RB_NamedList)
-        '
-        'RB_List
-        '
-        Me.RB_List.Name = "RB_List"
-        Me.Controls.Add(Me.RB_List)
-        '
-        'Panel_List
-        '
-        Me.Panel_List.Name = "Panel_List"
-        Me.Controls.Add(Me.Panel_List)
-        '
-        'RB_File
-        '
-        Me.RB_File.Name = "RB_File"
-        Me.Controls.Add(Me.RB_File)
         '
         'TabControlNC1
         '
         Me.TabControlNC1.Name = "TabControlNC1"
         Me.Controls.Add(Me.TabControlNC1)
         '
-        'Panel_NamedList
-        '
-        Me.Panel_NamedList.Name = "Panel_NamedList"
-        Me.Controls.Add(Me.Panel_NamedList)
-        '
-        'Panel_File
-        '
-        Me.Panel_File.Name = "Panel_File"
-        Me.Controls.Add(Me.Panel_File)
-        '
-        'Btn_RenameVL
-        '
-        Me.Btn_RenameVL.Name = "Btn_RenameVL"
-        Me.Controls.Add(Me.Btn_RenameVL)
-        '
-        'Btn_EditVL
-        '
-        Me.Btn_EditVL.Name = "Btn_EditVL"
-        Me.Controls.Add(Me.Btn_EditVL)
-        '
-        'Btn_NewVLList
-        '
-        Me.Btn_NewVLList.Name = "Btn_NewVLList"
-        Me.Controls.Add(Me.Btn_NewVLList)
-        '
-        'Btn_DeleteVL
-        '
-        Me.Btn_DeleteVL.Name = "Btn_DeleteVL"
-        Me.Controls.Add(Me.Btn_DeleteVL)
-        '
-        'Btn_ImportVL
-        '
-        Me.Btn_ImportVL.Name = "Btn_ImportVL"
-        Me.Controls.Add(Me.Btn_ImportVL)
-        '
-        'Btn_DuplicateVL
-        '
-        Me.Btn_DuplicateVL.Name = "Btn_DuplicateVL"
-        Me.Controls.Add(Me.Btn_DuplicateVL)
-        '
-        'ListBox_VLListName
-        '
-        Me.ListBox_VLListName.Name = "ListBox_VLListName"
-        Me.Controls.Add(Me.ListBox_VLListName)
-        '
-        'Label_FilePreview
-        '
-        Me.Label_FilePreview.Name = "Label_FilePreview"
-        Me.Controls.Add(Me.Label_FilePreview)
-        '
-        'TextBox_VLFile
-        '
-        Me.TextBox_VLFile.Name = "TextBox_VLFile"
-        Me.Controls.Add(Me.TextBox_VLFile)
-        '
-        'TextBox_VLFilePreview
-        '
-        Me.TextBox_VLFilePreview.Name = "TextBox_VLFilePreview"
-        Me.Controls.Add(Me.TextBox_VLFilePreview)
-        '
-        'Btn_FileBrowse
-        '
-        Me.Btn_FileBrowse.Name = "Btn_FileBrowse"
-        Me.Controls.Add(Me.Btn_FileBrowse)
-        '
         'HeadingUnderline1
         '
         Me.HeadingUnderline1.Name = "HeadingUnderline1"
         Me.Controls.Add(Me.HeadingUnderline1)
-        '
-        'Btn_EditVLFile
-        '
-        Me.Btn_EditVLFile.Name = "Btn_EditVLFile"
-        Me.Controls.Add(Me.Btn_EditVLFile)
-        '
-        'Btn_SaveAsList
-        '
-        Me.Btn_SaveAsList.Name = "Btn_SaveAsList"
-        Me.Controls.Add(Me.Btn_SaveAsList)
-        '
-        'LabelNC5
-        '
-        Me.LabelNC5.Name = "LabelNC5"
-        Me.Controls.Add(Me.LabelNC5)
         '
         'LabelNC4
         '
@@ -1166,16 +908,6 @@ Partial Public NotInheritable Class ValueLabelFrm
         Me.PanelNC3.Name = "PanelNC3"
         Me.Controls.Add(Me.PanelNC3)
         '
-        'RB_FileStoreNamePath
-        '
-        Me.RB_FileStoreNamePath.Name = "RB_FileStoreNamePath"
-        Me.Controls.Add(Me.RB_FileStoreNamePath)
-        '
-        'RB_FileStoreNameOnly
-        '
-        Me.RB_FileStoreNameOnly.Name = "RB_FileStoreNameOnly"
-        Me.Controls.Add(Me.RB_FileStoreNameOnly)
-        '
         'PanelNC1
         '
         Me.PanelNC1.Name = "PanelNC1"
@@ -1191,21 +923,6 @@ Partial Public NotInheritable Class ValueLabelFrm
         Me.PanelNC4.Name = "PanelNC4"
         Me.Controls.Add(Me.PanelNC4)
         '
-        'Panel_Title
-        '
-        Me.Panel_Title.Name = "Panel_Title"
-        Me.Controls.Add(Me.Panel_Title)
-        '
-        'Label_Title
-        '
-        Me.Label_Title.Name = "Label_Title"
-        Me.Controls.Add(Me.Label_Title)
-        '
-        'LabelNC6
-        '
-        Me.LabelNC6.Name = "LabelNC6"
-        Me.Controls.Add(Me.LabelNC6)
-        '
         'LabelNC3
         '
         Me.LabelNC3.Name = "LabelNC3"
@@ -1216,164 +933,20 @@ Partial Public NotInheritable Class ValueLabelFrm
         Me.LabelNC1.Name = "LabelNC1"
         Me.Controls.Add(Me.LabelNC1)
         '
-        'LabelNC7
-        '
-        Me.LabelNC7.Name = "LabelNC7"
-        Me.Controls.Add(Me.LabelNC7)
-        '
-        'LabelNC9
-        '
-        Me.LabelNC9.Name = "LabelNC9"
-        Me.Controls.Add(Me.LabelNC9)
-        '
-        'LabelNC8
-        '
-        Me.LabelNC8.Name = "LabelNC8"
-        Me.Controls.Add(Me.LabelNC8)
-        '
-        'Btn_ImportList
-        '
-        Me.Btn_ImportList.Name = "Btn_ImportList"
-        Me.Controls.Add(Me.Btn_ImportList)
-        '
-        'Panel_ListButtons
-        '
-        Me.Panel_ListButtons.Name = "Panel_ListButtons"
-        Me.Controls.Add(Me.Panel_ListButtons)
-        '
-        'Btn_Video
-        '
-        Me.Btn_Video.Name = "Btn_Video"
-        Me.Controls.Add(Me.Btn_Video)
-        '
         'panelFormBack1
         '
         Me.panelFormBack1.Name = "panelFormBack1"
         Me.Controls.Add(Me.panelFormBack1)
-        '
-        'navButtonsPanel
-        '
-        Me.navButtonsPanel.Name = "navButtonsPanel"
-        Me.Controls.Add(Me.navButtonsPanel)
-        '
-        'btnCancel
-        '
-        Me.btnCancel.Name = "btnCancel"
-        Me.Controls.Add(Me.btnCancel)
-        '
-        'btnOk
-        '
-        Me.btnOk.Name = "btnOk"
-        Me.Controls.Add(Me.btnOk)
         '
         'panelBlueBorder1
         '
         Me.panelBlueBorder1.Name = "panelBlueBorder1"
         Me.Controls.Add(Me.panelBlueBorder1)
         '
-        'panelBlueBorder2
-        '
-        Me.panelBlueBorder2.Name = "panelBlueBorder2"
-        Me.Controls.Add(Me.panelBlueBorder2)
-        '
-        'fpSpread1
-        '
-        Me.fpSpread1.Name = "fpSpread1"
-        Me.Controls.Add(Me.fpSpread1)
-        '
-        'contextEdit
-        '
-        Me.contextEdit.Name = "contextEdit"
-        '
-        'menuCut
-        '
-        Me.Context_Edit.Items.Add(Me.menuCut)
-        Me.menuCut.Name = "menuCut"
-        '
-        'menuCopy
-        '
-        Me.Context_Edit.Items.Add(Me.menuCopy)
-        Me.menuCopy.Name = "menuCopy"
-        '
-        'menuPaste
-        '
-        Me.Context_Edit.Items.Add(Me.menuPaste)
-        Me.menuPaste.Name = "menuPaste"
-        '
-        'contextMenuSeparator1
-        '
-        Me.Context_Edit.Items.Add(Me.contextMenuSeparator1)
-        Me.contextMenuSeparator1.Name = "contextMenuSeparator1"
-        '
-        'menuDelete
-        '
-        Me.Context_Edit.Items.Add(Me.menuDelete)
-        Me.menuDelete.Name = "menuDelete"
-        '
-        'contextMenuSeparator2
-        '
-        Me.Context_Edit.Items.Add(Me.contextMenuSeparator2)
-        Me.contextMenuSeparator2.Name = "contextMenuSeparator2"
-        '
-        'menuUndo
-        '
-        Me.Context_Edit.Items.Add(Me.menuUndo)
-        Me.menuUndo.Name = "menuUndo"
-        '
-        'menuRedo
-        '
-        Me.Context_Edit.Items.Add(Me.menuRedo)
-        Me.menuRedo.Name = "menuRedo"
-        '
-        'btnInsertValues
-        '
-        Me.btnInsertValues.Name = "btnInsertValues"
-        Me.Controls.Add(Me.btnInsertValues)
-        '
-        'panelControlsBack
-        '
-        Me.panelControlsBack.Name = "panelControlsBack"
-        Me.Controls.Add(Me.panelControlsBack)
-        '
-        'labelList
-        '
-        Me.labelList.Name = "labelList"
-        Me.Controls.Add(Me.labelList)
-        '
-        'panelVlType
-        '
-        Me.panelVlType.Name = "panelVlType"
-        Me.Controls.Add(Me.panelVlType)
-        '
-        'rbNamedList
-        '
-        Me.rbNamedList.Name = "rbNamedList"
-        Me.Controls.Add(Me.rbNamedList)
-        '
-        'rbList
-        '
-        Me.rbList.Name = "rbList"
-        Me.Controls.Add(Me.rbList)
-        '
         'labelNc2
         '
         Me.labelNc2.Name = "labelNc2"
         Me.Controls.Add(Me.labelNc2)
-        '
-        'panelList
-        '
-        Me.panelList.Name = "panelList"
-        Me.Controls.Add(Me.panelList)
-        '
-        'rbFile
-        '
-        Me.rbFile.Name = "rbFile"
-        Me.Controls.Add(Me.rbFile)
-        '
-        'tabControl1
-        '
-        Me.tabControl1.Name = "tabControl1"
-        Me.Controls.Add(Me.tabControl1)
         '
         'tabPage1
         '
@@ -1390,115 +963,17 @@ Partial Public NotInheritable Class ValueLabelFrm
         Me.tabPage3.Name = "tabPage3"
         Me.TabControlNC1.Controls.Add(Me.tabPage3)
         '
-        'panelNamedList
-        '
-        Me.panelNamedList.Name = "panelNamedList"
-        Me.Controls.Add(Me.panelNamedList)
-        '
-        'panelFile
-        '
-        Me.panelFile.Name = "panelFile"
-        Me.Controls.Add(Me.panelFile)
-        '
-        'btnRenameVl
-        '
-        Me.btnRenameVl.Name = "btnRenameVl"
-        Me.Controls.Add(Me.btnRenameVl)
-        '
-        'btnEditVl
-        '
-        Me.btnEditVl.Name = "btnEditVl"
-        Me.Controls.Add(Me.btnEditVl)
-        '
-        'btnNewVlList
-        '
-        Me.btnNewVlList.Name = "btnNewVlList"
-        Me.Controls.Add(Me.btnNewVlList)
-        '
-        'btnDeleteVl
-        '
-        Me.btnDeleteVl.Name = "btnDeleteVl"
-        Me.Controls.Add(Me.btnDeleteVl)
-        '
-        'btnImportVl
-        '
-        Me.btnImportVl.Name = "btnImportVl"
-        Me.Controls.Add(Me.btnImportVl)
-        '
-        'btnDuplicateVl
-        '
-        Me.btnDuplicateVl.Name = "btnDuplicateVl"
-        Me.Controls.Add(Me.btnDuplicateVl)
-        '
         'listBoxVlListName
         '
         Me.listBoxVlListName.Name = "listBoxVlListName"
         Me.Controls.Add(Me.listBoxVlListName)
-        '
-        'labelFilePreview
-        '
-        Me.labelFilePreview.Name = "labelFilePreview"
-        Me.Controls.Add(Me.labelFilePreview)
-        '
-        'textBoxVlFile
-        '
-        Me.textBoxVlFile.Name = "textBoxVlFile"
-        Me.Controls.Add(Me.textBoxVlFile)
-        '
-        'textBoxVlFilePreview
-        '
-        Me.textBoxVlFilePreview.Name = "textBoxVlFilePreview"
-        Me.Controls.Add(Me.textBoxVlFilePreview)
         '
         'btnFileBrowse
         '
         Me.btnFileBrowse.Name = "btnFileBrowse"
         Me.Controls.Add(Me.btnFileBrowse)
         '
-        'btnEditVlFile
         '
-        Me.btnEditVlFile.Name = "btnEditVlFile"
-        Me.Controls.Add(Me.btnEditVlFile)
-        '
-        'btnSaveAsList
-        '
-        Me.btnSaveAsList.Name = "btnSaveAsList"
-        Me.Controls.Add(Me.btnSaveAsList)
-        '
-        'rbFileStoreNamePath
-        '
-        Me.rbFileStoreNamePath.Name = "rbFileStoreNamePath"
-        Me.Controls.Add(Me.rbFileStoreNamePath)
-        '
-        'rbFileStoreNameOnly
-        '
-        Me.rbFileStoreNameOnly.Name = "rbFileStoreNameOnly"
-        Me.Controls.Add(Me.rbFileStoreNameOnly)
-        '
-        'panelTitle
-        '
-        Me.panelTitle.Name = "panelTitle"
-        Me.Controls.Add(Me.panelTitle)
-        '
-        'labelTitle
-        '
-        Me.labelTitle.Name = "labelTitle"
-        Me.Controls.Add(Me.labelTitle)
-        '
-        'btnImportList
-        '
-        Me.btnImportList.Name = "btnImportList"
-        Me.Controls.Add(Me.btnImportList)
-        '
-        'panelListButtons
-        '
-        Me.panelListButtons.Name = "panelListButtons"
-        Me.Controls.Add(Me.panelListButtons)
-        '
-        'btnVideo
-        '
-        Me.btnVideo.Name = "btnVideo"
-        Me.Controls.Add(Me.btnVideo)
         Me.ResumeLayout(False)
 
     End Sub

@@ -156,7 +156,7 @@ Partial Public NotInheritable Class ValueLabelFrm
                     ' Names are compared without regard to case, and the first match wins. If
                     ' nothing matches, the selection stays on index 0 and no labels are shown.
                     If UCase(labelText) = UCase(activeGrid._exportOptions.Lists(matchIndex).Name) Then
-                        GetItemList().SelectedIndex = matchIndex - _indexOffset
+                        ItemList.SelectedIndex = matchIndex - _indexOffset
                         DisplayValueLabels(activeGrid._exportOptions.Lists(matchIndex))
                         Exit For
                     End If
@@ -172,7 +172,7 @@ Partial Public NotInheritable Class ValueLabelFrm
                     ' when that directory is empty.
                     If directoryPart <> "" Then
                         _filePath = labelText
-                        GetFirstRadioButton().Checked = True
+                        FirstRadioButton.Checked = True
                     Else
                         If GlobalSettings.CurrentFileInfoType.Directory <> "" Then
                             ' The parts are joined with the separator read from the string table.
@@ -180,9 +180,9 @@ Partial Public NotInheritable Class ValueLabelFrm
                         Else
                             _filePath = GlobalSettings.ImportFileFilter & StringTable.ReadString(163827) & fileName
                         End If
-                        GetSecondRadioButton().Checked = True
+                        SecondRadioButton.Checked = True
                     End If
-                    GetEntryBox().Text = _filePath
+                    EntryBox.Text = _filePath
                 Else
                     ' With no reference text the path is cleared and the entry box is left
                     ' unchanged.
