@@ -6,104 +6,13 @@ Partial Class VarSelFrm
 
     <System.Diagnostics.DebuggerStepThrough()> _
         Private Sub InitializeComponent()
-        Me.PanelFormBack1 = New RenlevoControls.PanelFormBack()
-        Me.Btn_Cancel = New RenlevoControls.ButtonNC()
-        Me.Btn_OK = New RenlevoControls.ButtonNC()
         Me.PanelBlueBorder1 = New RenlevoControls.PanelBlueBorder()
-        Me.PanelNC1 = New RenlevoControls.PanelNC()
-        Me.PanelNC3 = New RenlevoControls.PanelNC()
-        Me.Panel_Buttons = New RenlevoControls.PanelNC()
-        Me.Btn_MoveTop = New RenlevoControls.ButtonNC()
-        Me.Panel_TopBack = New RenlevoControls.PanelNC()
-        Me.Panel_SpreadBack = New RenlevoControls.PanelBlueBorder()
-        Me.Btn_MoveBottom = New RenlevoControls.ButtonNC()
-        Me.Btn_DeleteVar = New RenlevoControls.ButtonNC()
         Me.Btn_MoveUp = New RenlevoControls.ButtonNC()
         Me.Btn_MoveDown = New RenlevoControls.ButtonNC()
-        Me.Btn_DeleteAll = New RenlevoControls.ButtonNC()
-        Me.Label_Title = New RenlevoControls.LabelNC()
-        Me.Panel_AddVarsBtns = New RenlevoControls.PanelNC()
-        Me.PanelCurved_Columns = New RenlevoControls.PanelCurvedNC()
-        Me.PanelCurved_Vars = New RenlevoControls.PanelCurvedNC()
-        Me.PanelNC4 = New RenlevoControls.PanelNC()
-        Me.PanelCurved_SelectedVars = New RenlevoControls.PanelCurvedNC()
-        Me.PanelCurvedNC5 = New RenlevoControls.PanelCurvedNC()
-        Me.PanelNC15 = New RenlevoControls.PanelNC()
-        Me.LabelNC2 = New RenlevoControls.LabelNC()
-        Me.PanelCurvedNC6 = New RenlevoControls.PanelCurvedNC()
-        Me.PanelNC16 = New RenlevoControls.PanelNC()
-        Me.PanelNC17 = New RenlevoControls.PanelNC()
-        Me.PanelNC18 = New RenlevoControls.PanelNC()
-        Me.PanelNC19 = New RenlevoControls.PanelNC()
-        Me.Menu_View = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_View_ShowOnlyEmpty = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_View_ShowSelected = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_View_ShowColNumbers = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_View_ShowColLabels = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem4 = New System.Windows.Forms.ToolStripSeparator()
-        Me.Menu_View_Sort123 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_View_SortABC = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_Format = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_Format_Collapsed = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_Format_Expanded = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
-        Me.Menu_Format_Names = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_Format_Numbers = New System.Windows.Forms.ToolStripMenuItem()
-        Me.SplitContainerNC1 = New RenlevoControls.SplitContainerNC()
-        Me.PanelCurved_DataPreview_Closed = New RenlevoControls.PanelCurvedNC()
-        Me.ListBox_Vars = New RenlevoControls.ListBoxNC()
-        Me.FPSPreview = New FarPoint.Win.Spread.FpSpread()
-        Me.ListBox_SelectedVars = New RenlevoControls.ListBoxNC()
-        Me.FormatMenu = New System.Windows.Forms.MenuStrip()
-        Me.Btn_DataPreview_Open = New RenlevoControls.ButtonNC()
-        Me.Btn_DataPreview_Closed = New RenlevoControls.ButtonNC()
-        Me.Panel_DataPreview_Separator = New RenlevoControls.PanelNC()
-        Me.PanelCurved_DataPreview_Open = New RenlevoControls.PanelCurvedNC()
-        Me.ToolTipNC1 = New RenlevoControls.ToolTipNC()
-        Me.Btn_Add = New RenlevoControls.ButtonNC()
         Me.MenuEdit = New System.Windows.Forms.MenuStrip()
-        Me.Menu_Edit = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_Edit_SelectAll = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
-        Me.Menu_Edit_Clear = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_Edit_ClearAll = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripSeparator5 = New System.Windows.Forms.ToolStripSeparator()
-        Me.Menu_Edit_Sort123 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_Edit_SortABC = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_View_ShowEmpty = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuStrip2 = New System.Windows.Forms.MenuStrip()
-        Me.Menu_Columns_Down = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
-        Me.Menu_Columns_Up = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuStrip3 = New System.Windows.Forms.MenuStrip()
-        Me.Menu_Clear_Selected = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Btn_Replace = New RenlevoControls.ButtonNC()
-        Me.menuFormatExpanded = New System.Windows.Forms.ToolStripMenuItem()
-        Me.separator1 = New System.Windows.Forms.ToolStripSeparator()
-        Me.menuFormatNames = New System.Windows.Forms.ToolStripMenuItem()
-        Me.menuFormatNumbers = New System.Windows.Forms.ToolStripMenuItem()
-        Me.splitContainer1 = New RenlevoControls.SplitContainerNC()
-        Me.panelCurvedDataPreviewClosed = New RenlevoControls.PanelCurvedNC()
-        Me.listBoxVars = New RenlevoControls.ListBoxNC()
         Me.preview = New FarPoint.Win.Spread.FpSpread()
-        Me.listBoxSelectedVars = New RenlevoControls.ListBoxNC()
-        Me.btnDataPreviewOpen = New RenlevoControls.ButtonNC()
-        Me.btnDataPreviewClosed = New RenlevoControls.ButtonNC()
-        Me.panelDataPreviewSeparator = New RenlevoControls.PanelNC()
-        Me.panelCurvedDataPreviewOpen = New RenlevoControls.PanelCurvedNC()
-        Me.toolTip1 = New RenlevoControls.ToolTipNC()
-        Me.btnAdd = New RenlevoControls.ButtonNC()
-        Me.editMenu = New System.Windows.Forms.MenuStrip()
-        Me.menuEditSelectAll = New System.Windows.Forms.ToolStripMenuItem()
-        Me.separator2 = New System.Windows.Forms.ToolStripSeparator()
-        Me.menuEditClear = New System.Windows.Forms.ToolStripMenuItem()
-        Me.menuEditClearAll = New System.Windows.Forms.ToolStripMenuItem()
-        Me.separator5 = New System.Windows.Forms.ToolStripSeparator()
-        Me.menuEditSort123 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.menuEditSortAbc = New System.Windows.Forms.ToolStripMenuItem()
-        Me.menuViewShowEmpty = New System.Windows.Forms.ToolStripMenuItem()
-        Me.menuColumnsDown = New System.Windows.Forms.ToolStripMenuItem()
-        Me.menuColumnsUp = New System.Windows.Forms.ToolStripMenuItem()
         Me.ViewMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SelectionListBox = New RenlevoControls.ListBoxNC()
         Me.FormBackPanel = New RenlevoControls.PanelFormBack()
@@ -120,7 +29,6 @@ Partial Class VarSelFrm
         Me.FileMenuStrip = New System.Windows.Forms.MenuStrip()
         Me.HelpMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.EditMenuStrip = New System.Windows.Forms.MenuStrip()
-        Me.SearchMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MainMenuStrip = New System.Windows.Forms.MenuStrip()
         Me.FileMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.ExitMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -172,7 +80,6 @@ Partial Class VarSelFrm
         Me.PrimaryButton = New RenlevoControls.ButtonNC()
         Me.ContextMenuStrip = New System.Windows.Forms.MenuStrip()
         Me.ViewMenu = New System.Windows.Forms.ToolStripMenuItem()
-        Me.PrimaryMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ZoomMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.PrimarySeparator = New System.Windows.Forms.ToolStripSeparator()
         Me.SecondaryMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -1152,65 +1059,10 @@ Partial Class VarSelFrm
         Me.ContextMenuStrip.ResumeLayout(False)
         Me.ContextMenuStrip.PerformLayout()
         '
-        'PanelFormBack1
-        '
-        Me.PanelFormBack1.Name = "PanelFormBack1"
-        Me.Controls.Add(Me.PanelFormBack1)
-        '
-        'Btn_Cancel
-        '
-        Me.Btn_Cancel.Name = "Btn_Cancel"
-        Me.Controls.Add(Me.Btn_Cancel)
-        '
-        'Btn_OK
-        '
-        Me.Btn_OK.Name = "Btn_OK"
-        Me.Controls.Add(Me.Btn_OK)
-        '
         'PanelBlueBorder1
         '
         Me.PanelBlueBorder1.Name = "PanelBlueBorder1"
         Me.Controls.Add(Me.PanelBlueBorder1)
-        '
-        'PanelNC1
-        '
-        Me.PanelNC1.Name = "PanelNC1"
-        Me.Controls.Add(Me.PanelNC1)
-        '
-        'PanelNC3
-        '
-        Me.PanelNC3.Name = "PanelNC3"
-        Me.Controls.Add(Me.PanelNC3)
-        '
-        'Panel_Buttons
-        '
-        Me.Panel_Buttons.Name = "Panel_Buttons"
-        Me.Controls.Add(Me.Panel_Buttons)
-        '
-        'Btn_MoveTop
-        '
-        Me.Btn_MoveTop.Name = "Btn_MoveTop"
-        Me.Controls.Add(Me.Btn_MoveTop)
-        '
-        'Panel_TopBack
-        '
-        Me.Panel_TopBack.Name = "Panel_TopBack"
-        Me.Controls.Add(Me.Panel_TopBack)
-        '
-        'Panel_SpreadBack
-        '
-        Me.Panel_SpreadBack.Name = "Panel_SpreadBack"
-        Me.Controls.Add(Me.Panel_SpreadBack)
-        '
-        'Btn_MoveBottom
-        '
-        Me.Btn_MoveBottom.Name = "Btn_MoveBottom"
-        Me.Controls.Add(Me.Btn_MoveBottom)
-        '
-        'Btn_DeleteVar
-        '
-        Me.Btn_DeleteVar.Name = "Btn_DeleteVar"
-        Me.Controls.Add(Me.Btn_DeleteVar)
         '
         'Btn_MoveUp
         '
@@ -1222,415 +1074,25 @@ Partial Class VarSelFrm
         Me.Btn_MoveDown.Name = "Btn_MoveDown"
         Me.Controls.Add(Me.Btn_MoveDown)
         '
-        'Btn_DeleteAll
-        '
-        Me.Btn_DeleteAll.Name = "Btn_DeleteAll"
-        Me.Controls.Add(Me.Btn_DeleteAll)
-        '
-        'Label_Title
-        '
-        Me.Label_Title.Name = "Label_Title"
-        Me.Controls.Add(Me.Label_Title)
-        '
-        'Panel_AddVarsBtns
-        '
-        Me.Panel_AddVarsBtns.Name = "Panel_AddVarsBtns"
-        Me.Controls.Add(Me.Panel_AddVarsBtns)
-        '
-        'PanelCurved_Columns
-        '
-        Me.PanelCurved_Columns.Name = "PanelCurved_Columns"
-        Me.Controls.Add(Me.PanelCurved_Columns)
-        '
-        'PanelCurved_Vars
-        '
-        Me.PanelCurved_Vars.Name = "PanelCurved_Vars"
-        Me.Controls.Add(Me.PanelCurved_Vars)
-        '
-        'PanelNC4
-        '
-        Me.PanelNC4.Name = "PanelNC4"
-        Me.Controls.Add(Me.PanelNC4)
-        '
-        'PanelCurved_SelectedVars
-        '
-        Me.PanelCurved_SelectedVars.Name = "PanelCurved_SelectedVars"
-        Me.Controls.Add(Me.PanelCurved_SelectedVars)
-        '
-        'PanelCurvedNC5
-        '
-        Me.PanelCurvedNC5.Name = "PanelCurvedNC5"
-        Me.Controls.Add(Me.PanelCurvedNC5)
-        '
-        'PanelNC15
-        '
-        Me.PanelNC15.Name = "PanelNC15"
-        Me.Controls.Add(Me.PanelNC15)
-        '
-        'LabelNC2
-        '
-        Me.LabelNC2.Name = "LabelNC2"
-        Me.Controls.Add(Me.LabelNC2)
-        '
-        'PanelCurvedNC6
-        '
-        Me.PanelCurvedNC6.Name = "PanelCurvedNC6"
-        Me.Controls.Add(Me.PanelCurvedNC6)
-        '
-        'PanelNC16
-        '
-        Me.PanelNC16.Name = "PanelNC16"
-        Me.Controls.Add(Me.PanelNC16)
-        '
-        'PanelNC17
-        '
-        Me.PanelNC17.Name = "PanelNC17"
-        Me.Controls.Add(Me.PanelNC17)
-        '
-        'PanelNC18
-        '
-        Me.PanelNC18.Name = "PanelNC18"
-        Me.Controls.Add(Me.PanelNC18)
-        '
-        'PanelNC19
-        '
-        Me.PanelNC19.Name = "PanelNC19"
-        Me.Controls.Add(Me.PanelNC19)
-        '
-        'Menu_View
-        '
-        Me.MenuEdit.Items.Add(Me.Menu_View)
-        Me.Menu_View.Name = "Menu_View"
-        '
-        'Menu_View_ShowOnlyEmpty
-        '
-        Me.MenuEdit.Items.Add(Me.Menu_View_ShowOnlyEmpty)
-        Me.Menu_View_ShowOnlyEmpty.Name = "Menu_View_ShowOnlyEmpty"
-        '
-        'Menu_View_ShowSelected
-        '
-        Me.MenuEdit.Items.Add(Me.Menu_View_ShowSelected)
-        Me.Menu_View_ShowSelected.Name = "Menu_View_ShowSelected"
-        '
-        'Menu_View_ShowColNumbers
-        '
-        Me.MenuEdit.Items.Add(Me.Menu_View_ShowColNumbers)
-        Me.Menu_View_ShowColNumbers.Name = "Menu_View_ShowColNumbers"
-        '
-        'Menu_View_ShowColLabels
-        '
-        Me.MenuEdit.Items.Add(Me.Menu_View_ShowColLabels)
-        Me.Menu_View_ShowColLabels.Name = "Menu_View_ShowColLabels"
-        '
         'ToolStripMenuItem4
         '
         Me.ToolbarMenuStrip.Items.Add(Me.ToolStripMenuItem4)
         Me.ToolStripMenuItem4.Name = "ToolStripMenuItem4"
-        '
-        'Menu_View_Sort123
-        '
-        Me.MenuEdit.Items.Add(Me.Menu_View_Sort123)
-        Me.Menu_View_Sort123.Name = "Menu_View_Sort123"
-        '
-        'Menu_View_SortABC
-        '
-        Me.MenuEdit.Items.Add(Me.Menu_View_SortABC)
-        Me.Menu_View_SortABC.Name = "Menu_View_SortABC"
-        '
-        'Menu_Format
-        '
-        Me.MenuEdit.Items.Add(Me.Menu_Format)
-        Me.Menu_Format.Name = "Menu_Format"
-        '
-        'Menu_Format_Collapsed
-        '
-        Me.MenuEdit.Items.Add(Me.Menu_Format_Collapsed)
-        Me.Menu_Format_Collapsed.Name = "Menu_Format_Collapsed"
-        '
-        'Menu_Format_Expanded
-        '
-        Me.MenuEdit.Items.Add(Me.Menu_Format_Expanded)
-        Me.Menu_Format_Expanded.Name = "Menu_Format_Expanded"
-        '
-        'ToolStripSeparator1
-        '
-        Me.ToolbarMenuStrip.Items.Add(Me.ToolStripSeparator1)
-        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
-        '
-        'Menu_Format_Names
-        '
-        Me.MenuEdit.Items.Add(Me.Menu_Format_Names)
-        Me.Menu_Format_Names.Name = "Menu_Format_Names"
-        '
-        'Menu_Format_Numbers
-        '
-        Me.MenuEdit.Items.Add(Me.Menu_Format_Numbers)
-        Me.Menu_Format_Numbers.Name = "Menu_Format_Numbers"
-        '
-        'SplitContainerNC1
-        '
-        Me.SplitContainerNC1.Name = "SplitContainerNC1"
-        Me.Controls.Add(Me.SplitContainerNC1)
-        '
-        'PanelCurved_DataPreview_Closed
-        '
-        Me.PanelCurved_DataPreview_Closed.Name = "PanelCurved_DataPreview_Closed"
-        Me.Controls.Add(Me.PanelCurved_DataPreview_Closed)
-        '
-        'ListBox_Vars
-        '
-        Me.ListBox_Vars.Name = "ListBox_Vars"
-        Me.Controls.Add(Me.ListBox_Vars)
-        '
-        'FPSPreview
-        '
-        Me.FPSPreview.Name = "FPSPreview"
-        Me.Controls.Add(Me.FPSPreview)
-        '
-        'ListBox_SelectedVars
-        '
-        Me.ListBox_SelectedVars.Name = "ListBox_SelectedVars"
-        Me.Controls.Add(Me.ListBox_SelectedVars)
-        '
-        'FormatMenu
-        '
-        Me.FormatMenu.Name = "FormatMenu"
-        Me.Controls.Add(Me.FormatMenu)
-        '
-        'Btn_DataPreview_Open
-        '
-        Me.Btn_DataPreview_Open.Name = "Btn_DataPreview_Open"
-        Me.Controls.Add(Me.Btn_DataPreview_Open)
-        '
-        'Btn_DataPreview_Closed
-        '
-        Me.Btn_DataPreview_Closed.Name = "Btn_DataPreview_Closed"
-        Me.Controls.Add(Me.Btn_DataPreview_Closed)
-        '
-        'Panel_DataPreview_Separator
-        '
-        Me.Panel_DataPreview_Separator.Name = "Panel_DataPreview_Separator"
-        Me.Controls.Add(Me.Panel_DataPreview_Separator)
-        '
-        'PanelCurved_DataPreview_Open
-        '
-        Me.PanelCurved_DataPreview_Open.Name = "PanelCurved_DataPreview_Open"
-        Me.Controls.Add(Me.PanelCurved_DataPreview_Open)
-        '
-        'Btn_Add
-        '
-        Me.Btn_Add.Name = "Btn_Add"
-        Me.Controls.Add(Me.Btn_Add)
         '
         'MenuEdit
         '
         Me.MenuEdit.Name = "MenuEdit"
         Me.Controls.Add(Me.MenuEdit)
         '
-        'Menu_Edit
-        '
-        Me.MenuEdit.Items.Add(Me.Menu_Edit)
-        Me.Menu_Edit.Name = "Menu_Edit"
-        '
-        'Menu_Edit_SelectAll
-        '
-        Me.MenuEdit.Items.Add(Me.Menu_Edit_SelectAll)
-        Me.Menu_Edit_SelectAll.Name = "Menu_Edit_SelectAll"
-        '
-        'ToolStripSeparator2
-        '
-        Me.ToolbarMenuStrip.Items.Add(Me.ToolStripSeparator2)
-        Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
-        '
-        'Menu_Edit_Clear
-        '
-        Me.MenuEdit.Items.Add(Me.Menu_Edit_Clear)
-        Me.Menu_Edit_Clear.Name = "Menu_Edit_Clear"
-        '
-        'Menu_Edit_ClearAll
-        '
-        Me.MenuEdit.Items.Add(Me.Menu_Edit_ClearAll)
-        Me.Menu_Edit_ClearAll.Name = "Menu_Edit_ClearAll"
-        '
-        'ToolStripSeparator5
-        '
-        Me.ToolbarMenuStrip.Items.Add(Me.ToolStripSeparator5)
-        Me.ToolStripSeparator5.Name = "ToolStripSeparator5"
-        '
-        'Menu_Edit_Sort123
-        '
-        Me.MenuEdit.Items.Add(Me.Menu_Edit_Sort123)
-        Me.Menu_Edit_Sort123.Name = "Menu_Edit_Sort123"
-        '
-        'Menu_Edit_SortABC
-        '
-        Me.MenuEdit.Items.Add(Me.Menu_Edit_SortABC)
-        Me.Menu_Edit_SortABC.Name = "Menu_Edit_SortABC"
-        '
-        'Menu_View_ShowEmpty
-        '
-        Me.MenuEdit.Items.Add(Me.Menu_View_ShowEmpty)
-        Me.Menu_View_ShowEmpty.Name = "Menu_View_ShowEmpty"
-        '
-        'MenuStrip2
-        '
-        Me.MenuStrip2.Name = "MenuStrip2"
-        Me.Controls.Add(Me.MenuStrip2)
-        '
-        'Menu_Columns_Down
-        '
-        Me.MenuEdit.Items.Add(Me.Menu_Columns_Down)
-        Me.Menu_Columns_Down.Name = "Menu_Columns_Down"
-        '
         'MenuStrip1
         '
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.Controls.Add(Me.MenuStrip1)
         '
-        'Menu_Columns_Up
-        '
-        Me.MenuEdit.Items.Add(Me.Menu_Columns_Up)
-        Me.Menu_Columns_Up.Name = "Menu_Columns_Up"
-        '
-        'MenuStrip3
-        '
-        Me.MenuStrip3.Name = "MenuStrip3"
-        Me.Controls.Add(Me.MenuStrip3)
-        '
-        'Menu_Clear_Selected
-        '
-        Me.MenuEdit.Items.Add(Me.Menu_Clear_Selected)
-        Me.Menu_Clear_Selected.Name = "Menu_Clear_Selected"
-        '
-        'Btn_Replace
-        '
-        Me.Btn_Replace.Name = "Btn_Replace"
-        Me.Controls.Add(Me.Btn_Replace)
-        '
-        'menuFormatExpanded
-        '
-        Me.MenuEdit.Items.Add(Me.menuFormatExpanded)
-        Me.menuFormatExpanded.Name = "menuFormatExpanded"
-        '
-        'separator1
-        '
-        Me.ViewMenu.Items.Add(Me.separator1)
-        Me.separator1.Name = "separator1"
-        '
-        'menuFormatNames
-        '
-        Me.MenuEdit.Items.Add(Me.menuFormatNames)
-        Me.menuFormatNames.Name = "menuFormatNames"
-        '
-        'menuFormatNumbers
-        '
-        Me.MenuEdit.Items.Add(Me.menuFormatNumbers)
-        Me.menuFormatNumbers.Name = "menuFormatNumbers"
-        '
-        'splitContainer1
-        '
-        Me.splitContainer1.Name = "splitContainer1"
-        Me.Controls.Add(Me.splitContainer1)
-        '
-        'panelCurvedDataPreviewClosed
-        '
-        Me.panelCurvedDataPreviewClosed.Name = "panelCurvedDataPreviewClosed"
-        Me.Controls.Add(Me.panelCurvedDataPreviewClosed)
-        '
-        'listBoxVars
-        '
-        Me.listBoxVars.Name = "listBoxVars"
-        Me.Controls.Add(Me.listBoxVars)
-        '
         'preview
         '
         Me.preview.Name = "preview"
         Me.Controls.Add(Me.preview)
-        '
-        'listBoxSelectedVars
-        '
-        Me.listBoxSelectedVars.Name = "listBoxSelectedVars"
-        Me.Controls.Add(Me.listBoxSelectedVars)
-        '
-        'btnDataPreviewOpen
-        '
-        Me.btnDataPreviewOpen.Name = "btnDataPreviewOpen"
-        Me.Controls.Add(Me.btnDataPreviewOpen)
-        '
-        'btnDataPreviewClosed
-        '
-        Me.btnDataPreviewClosed.Name = "btnDataPreviewClosed"
-        Me.Controls.Add(Me.btnDataPreviewClosed)
-        '
-        'panelDataPreviewSeparator
-        '
-        Me.panelDataPreviewSeparator.Name = "panelDataPreviewSeparator"
-        Me.Controls.Add(Me.panelDataPreviewSeparator)
-        '
-        'panelCurvedDataPreviewOpen
-        '
-        Me.panelCurvedDataPreviewOpen.Name = "panelCurvedDataPreviewOpen"
-        Me.Controls.Add(Me.panelCurvedDataPreviewOpen)
-        '
-        'btnAdd
-        '
-        Me.btnAdd.Name = "btnAdd"
-        Me.Controls.Add(Me.btnAdd)
-        '
-        'editMenu
-        '
-        Me.editMenu.Name = "editMenu"
-        Me.Controls.Add(Me.editMenu)
-        '
-        'menuEditSelectAll
-        '
-        Me.MenuEdit.Items.Add(Me.menuEditSelectAll)
-        Me.menuEditSelectAll.Name = "menuEditSelectAll"
-        '
-        'separator2
-        '
-        Me.ViewMenu.Items.Add(Me.separator2)
-        Me.separator2.Name = "separator2"
-        '
-        'menuEditClear
-        '
-        Me.MenuEdit.Items.Add(Me.menuEditClear)
-        Me.menuEditClear.Name = "menuEditClear"
-        '
-        'menuEditClearAll
-        '
-        Me.MenuEdit.Items.Add(Me.menuEditClearAll)
-        Me.menuEditClearAll.Name = "menuEditClearAll"
-        '
-        'separator5
-        '
-        Me.ViewMenu.Items.Add(Me.separator5)
-        Me.separator5.Name = "separator5"
-        '
-        'menuEditSort123
-        '
-        Me.MenuEdit.Items.Add(Me.menuEditSort123)
-        Me.menuEditSort123.Name = "menuEditSort123"
-        '
-        'menuEditSortAbc
-        '
-        Me.MenuEdit.Items.Add(Me.menuEditSortAbc)
-        Me.menuEditSortAbc.Name = "menuEditSortAbc"
-        '
-        'menuViewShowEmpty
-        '
-        Me.MenuEdit.Items.Add(Me.menuViewShowEmpty)
-        Me.menuViewShowEmpty.Name = "menuViewShowEmpty"
-        '
-        'menuColumnsDown
-        '
-        Me.MenuEdit.Items.Add(Me.menuColumnsDown)
-        Me.menuColumnsDown.Name = "menuColumnsDown"
-        '
-        'menuColumnsUp
-        '
-        Me.MenuEdit.Items.Add(Me.menuColumnsUp)
-        Me.menuColumnsUp.Name = "menuColumnsUp"
         '
         'ViewMenuItem
         '
