@@ -25,7 +25,6 @@ Partial NotInheritable Class ExportSubsetFrm
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-
         Me.PanelFormBack1 = New RenlevoControls.PanelFormBack()
         Me.PanelBlueBorder1 = New RenlevoControls.PanelBlueBorder()
         Me.PanelNC1 = New RenlevoControls.PanelNC()
@@ -285,7 +284,6 @@ Partial NotInheritable Class ExportSubsetFrm
         Me.Panel_Rows.ResumeLayout(False)
         Me.Panel_Rows.PerformLayout()
         Me.NavButtonsPanel.ResumeLayout(False)
-
         Me.ResumeLayout(False)
 
     End Sub

@@ -25,7 +25,6 @@ Partial Class SpreadCreateContrastFrm
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
-
         Me.Btn_Close = New RenlevoControls.ButtonNC()
         Me.Btn_Apply = New RenlevoControls.ButtonNC()
         Me.PanelFormBack1 = New RenlevoControls.PanelFormBack()
@@ -383,7 +382,6 @@ Partial Class SpreadCreateContrastFrm
         Me.Panel_Type.ResumeLayout(False)
         Me.Panel_Type.PerformLayout()
         Me.Panel1.ResumeLayout(False)
-
         Me.ResumeLayout(False)
 
     End Sub

@@ -23,7 +23,6 @@ Partial Class SpreadStackDataFrm
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-
         Me.CloseButton = New RenlevoControls.ButtonNC()
         Me.ApplyButton = New RenlevoControls.ButtonNC()
         Me.FormBackPanel = New RenlevoControls.PanelFormBack()
@@ -609,7 +608,6 @@ Partial Class SpreadStackDataFrm
         Me.ExColByColPanel.ResumeLayout(False)
         Me.ExColByColPanel.PerformLayout()
         Me.ButtonPanel.ResumeLayout(False)
-
         Me.ResumeLayout(False)
 
     End Sub

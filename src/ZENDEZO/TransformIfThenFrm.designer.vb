@@ -25,7 +25,6 @@ Partial Class TransformIfThenFrm
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-
         Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(TransformIfThenFrm))
         Me.MainPanel = New RenlevoControls.PanelFormBack()
@@ -608,7 +607,6 @@ Partial Class TransformIfThenFrm
         Me.NotesPanel.ResumeLayout(False)
         Me.NavButtonsPanel.ResumeLayout(False)
         Me.HelpPanel.ResumeLayout(False)
-
         Me.ResumeLayout(False)
 
     End Sub
