@@ -115,7 +115,6 @@ Partial Class PasswordForm
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip()
         Me.StatusStrip1 = New System.Windows.Forms.StatusStrip()
-        Me._lastClickedButton = New RenlevoControls.ButtonOrange()
         Me.Menu_Help_PASSHomeHelp = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Help_PurchaseInfo = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Window_PASSHome = New System.Windows.Forms.ToolStripMenuItem()
@@ -205,11 +204,6 @@ Partial Class PasswordForm
         Me.StatusStrip1.Name = "StatusStrip1"
         Me.Controls.Add(Me.StatusStrip1)
         '
-        '
-        '_lastClickedButton
-        '
-        Me._lastClickedButton.Name = "_lastClickedButton"
-        Me.Controls.Add(Me._lastClickedButton)
         '
         'Menu_Help_PASSHomeHelp
         '

@@ -25,7 +25,6 @@ Partial Class SpreadFindReplaceFrm
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.My_fp = New System.Windows.Forms.FpSpread()
         Me.TabControl1 = New RenlevoControls.TabControlNC()
         Me.Tab_Find = New System.Windows.Forms.TabPage()
         Me.Panel_Main = New RenlevoControls.PanelNC()
@@ -329,11 +328,6 @@ Partial Class SpreadFindReplaceFrm
         Me.PanelBlueBorder1.ResumeLayout(False)
         Me.PanelNCSSfont1.ResumeLayout(False)
         Me.Panel_Buttons.ResumeLayout(False)
-        '
-        'My_fp
-        '
-        Me.My_fp.Name = "My_fp"
-        Me.Controls.Add(Me.My_fp)
         Me.ResumeLayout(False)
 
     End Sub
