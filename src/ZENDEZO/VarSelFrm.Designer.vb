@@ -1096,7 +1096,7 @@ Partial Class VarSelFrm
         '
         'ViewMenuItem
         '
-        Me.ViewMenu.Items.Add(Me.ViewMenuItem)
+        Me.ViewMenu.DropDownItems.Add(Me.ViewMenuItem)
         Me.ViewMenuItem.Name = "ViewMenuItem"
         Me.ResumeLayout(False)
 
