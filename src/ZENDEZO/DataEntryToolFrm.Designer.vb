@@ -9,11 +9,6 @@ Partial Class DataEntryToolFrm
     Private Sub InitializeComponent()
         Me.ComboBox_NavigationType = New RenlevoControls.ComboBoxNC()
         Me.CheckBox_DisplayDataType = New RenlevoControls.CheckBoxNC()
-        Me.PanelFormBack1 = New RenlevoControls.PanelFormBack()
-        Me.PanelBlueBorder1 = New RenlevoControls.PanelBlueBorder()
-        Me.Context_Menu = New System.Windows.Forms.ContextMenuStrip()
-        Me.PanelNC1 = New RenlevoControls.PanelNC()
-        Me.LabelNC1 = New RenlevoControls.LabelNC()
         Me._components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(DataEntryToolFrm))
         Dim FlatScrollBarRenderer1 As FarPoint.Win.Spread.FlatScrollBarRenderer = New FarPoint.Win.Spread.FlatScrollBarRenderer()
@@ -600,29 +595,7 @@ Partial Class DataEntryToolFrm
         Me.CheckBox_DisplayDataType.Name = "CheckBox_DisplayDataType"
         Me.Controls.Add(Me.CheckBox_DisplayDataType)
         '
-        'PanelFormBack1
         '
-        Me.PanelFormBack1.Name = "PanelFormBack1"
-        Me.Controls.Add(Me.PanelFormBack1)
-        '
-        'PanelBlueBorder1
-        '
-        Me.PanelBlueBorder1.Name = "PanelBlueBorder1"
-        Me.Controls.Add(Me.PanelBlueBorder1)
-        '
-        'Context_Menu
-        '
-        Me.Context_Menu.Name = "Context_Menu"
-        '
-        'PanelNC1
-        '
-        Me.PanelNC1.Name = "PanelNC1"
-        Me.Controls.Add(Me.PanelNC1)
-        '
-        'LabelNC1
-        '
-        Me.LabelNC1.Name = "LabelNC1"
-        Me.Controls.Add(Me.LabelNC1)
         Me.ResumeLayout(False)
 
     End Sub

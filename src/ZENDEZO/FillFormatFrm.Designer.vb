@@ -176,16 +176,10 @@ Partial Class FillFormatFrm
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
-        Me.Btn_Fill0 = New RenlevoControls.SplitButton()
-        Me.Btn_Fill100 = New RenlevoControls.SplitButton()
-        Me.TabControlNC1 = New RenlevoControls.TabControlNC()
-        Me.Spin_Trans100 = New RenlevoControls.SpinBoxNC()
-        Me.Spin_Trans0 = New RenlevoControls.SpinBoxNC()
         Me.Radio_MultipleFills = New RenlevoControls.RadioButtonNC()
         Me.Radio_SingleFill = New RenlevoControls.RadioButtonNC()
         Me.Radio_SingleStyleWGroupFills = New RenlevoControls.RadioButtonNC()
         Me.Panel_SingleStyleWGroupFills = New RenlevoControls.PanelNC()
-        Me.Spin_Trans101 = New RenlevoControls.SpinBoxNC()
         Me.Menu_File = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_ResetDefault = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_LoadFillsFile = New System.Windows.Forms.ToolStripMenuItem()
@@ -292,7 +286,6 @@ Partial Class FillFormatFrm
         Me.SplitButtonAspen = New RenlevoControls.SplitButton()
         Me.UpdateTimer = New System.Windows.Forms.Timer()
         Me.HeadingLine = New RenlevoControls.HeadingUnderline()
-        Me.MainTabs = New RenlevoControls.TabControlNC()
         Me.panel1 = New System.Windows.Forms.Panel()
         Me.PanelToolbar = New RenlevoControls.PanelNC()
         Me.PanelContent = New RenlevoControls.PanelNC()
@@ -417,31 +410,6 @@ Partial Class FillFormatFrm
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.Controls.Add(Me.MenuStrip1)
         '
-        'Btn_Fill0
-        '
-        Me.Btn_Fill0.Name = "Btn_Fill0"
-        Me.Controls.Add(Me.Btn_Fill0)
-        '
-        'Btn_Fill100
-        '
-        Me.Btn_Fill100.Name = "Btn_Fill100"
-        Me.Controls.Add(Me.Btn_Fill100)
-        '
-        '
-        'TabControlNC1
-        '
-        Me.TabControlNC1.Name = "TabControlNC1"
-        Me.Controls.Add(Me.TabControlNC1)
-        '
-        'Spin_Trans100
-        '
-        Me.Spin_Trans100.Name = "Spin_Trans100"
-        Me.Controls.Add(Me.Spin_Trans100)
-        '
-        'Spin_Trans0
-        '
-        Me.Spin_Trans0.Name = "Spin_Trans0"
-        Me.Controls.Add(Me.Spin_Trans0)
         '
         'Radio_MultipleFills
         '
@@ -462,11 +430,6 @@ Partial Class FillFormatFrm
         '
         Me.Panel_SingleStyleWGroupFills.Name = "Panel_SingleStyleWGroupFills"
         Me.Controls.Add(Me.Panel_SingleStyleWGroupFills)
-        '
-        'Spin_Trans101
-        '
-        Me.Spin_Trans101.Name = "Spin_Trans101"
-        Me.Controls.Add(Me.Spin_Trans101)
         '
         'Menu_File
         '
@@ -994,11 +957,6 @@ Partial Class FillFormatFrm
         '
         Me.HeadingLine.Name = "HeadingLine"
         Me.Controls.Add(Me.HeadingLine)
-        '
-        'MainTabs
-        '
-        Me.MainTabs.Name = "MainTabs"
-        Me.Controls.Add(Me.MainTabs)
         '
         'panel1
         '

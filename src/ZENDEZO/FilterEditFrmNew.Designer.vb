@@ -7,21 +7,6 @@ Partial NotInheritable Class FilterEditFrmNew
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
-        Me._menuStrip = New System.Windows.Forms.MenuStrip()
-        Me.LabelNC9 = New RenlevoControls.LabelNC()
-        Me.ButtonNC3 = New RenlevoControls.ButtonNC()
-        Me.ComboBoxNC2 = New RenlevoControls.ComboBoxNC()
-        Me.LabelNC3 = New RenlevoControls.LabelNC()
-        Me.ButtonNC2 = New RenlevoControls.ButtonNC()
-        Me.TabControlNC1 = New RenlevoControls.TabControlNC()
-        Me.TabPage1 = New System.Windows.Forms.TabPage()
-        Me.TabPage2 = New System.Windows.Forms.TabPage()
-        Me.SplitContainer1 = New System.Windows.Forms.SplitContainer()
-        Me.PanelBlueBorder1 = New RenlevoControls.PanelBlueBorder()
-        Me.PanelNC17 = New RenlevoControls.PanelNC()
-        Me.LabelNC1 = New RenlevoControls.LabelNC()
-        Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
-        Me.LabelNC11 = New RenlevoControls.LabelNC()
         Me.Button16 = New RenlevoControls.ButtonNC()
         FormBack = New RenlevoControls.PanelFormBack()
         MainSplitContainer = New System.Windows.Forms.SplitContainer()
@@ -1492,81 +1477,6 @@ Partial NotInheritable Class FilterEditFrmNew
         Me.MainMenu.ResumeLayout(False)
         Me.MainMenu.PerformLayout()
         Me.ContentPanel.ResumeLayout(False)
-        '
-        '_menuStrip
-        '
-        Me._menuStrip.Name = "_menuStrip"
-        Me.Controls.Add(Me._menuStrip)
-        '
-        'LabelNC9
-        '
-        Me.LabelNC9.Name = "LabelNC9"
-        Me.Controls.Add(Me.LabelNC9)
-        '
-        'ButtonNC3
-        '
-        Me.ButtonNC3.Name = "ButtonNC3"
-        Me.Controls.Add(Me.ButtonNC3)
-        '
-        'ComboBoxNC2
-        '
-        Me.ComboBoxNC2.Name = "ComboBoxNC2"
-        Me.Controls.Add(Me.ComboBoxNC2)
-        '
-        'LabelNC3
-        '
-        Me.LabelNC3.Name = "LabelNC3"
-        Me.Controls.Add(Me.LabelNC3)
-        '
-        'ButtonNC2
-        '
-        Me.ButtonNC2.Name = "ButtonNC2"
-        Me.Controls.Add(Me.ButtonNC2)
-        '
-        'TabControlNC1
-        '
-        Me.TabControlNC1.Name = "TabControlNC1"
-        Me.Controls.Add(Me.TabControlNC1)
-        '
-        'TabPage1
-        '
-        Me.TabPage1.Name = "TabPage1"
-        Me.MainTabControl.Controls.Add(Me.TabPage1)
-        '
-        'TabPage2
-        '
-        Me.TabPage2.Name = "TabPage2"
-        Me.MainTabControl.Controls.Add(Me.TabPage2)
-        '
-        'SplitContainer1
-        '
-        Me.SplitContainer1.Name = "SplitContainer1"
-        Me.Controls.Add(Me.SplitContainer1)
-        '
-        'PanelBlueBorder1
-        '
-        Me.PanelBlueBorder1.Name = "PanelBlueBorder1"
-        Me.Controls.Add(Me.PanelBlueBorder1)
-        '
-        'PanelNC17
-        '
-        Me.PanelNC17.Name = "PanelNC17"
-        Me.Controls.Add(Me.PanelNC17)
-        '
-        'LabelNC1
-        '
-        Me.LabelNC1.Name = "LabelNC1"
-        Me.Controls.Add(Me.LabelNC1)
-        '
-        'MenuStrip1
-        '
-        Me.MenuStrip1.Name = "MenuStrip1"
-        Me.Controls.Add(Me.MenuStrip1)
-        '
-        'LabelNC11
-        '
-        Me.LabelNC11.Name = "LabelNC11"
-        Me.Controls.Add(Me.LabelNC11)
         '
         'Button16
         '

@@ -138,7 +138,6 @@ Partial Class LineFormatFrm1
         Me.FormButton26 = New RenlevoControls.SplitButton()
         Me.FormButton27 = New RenlevoControls.SplitButton()
         Me.FormButton28 = New RenlevoControls.SplitButton()
-        Me.TabControlNC1 = New RenlevoControls.TabControlNC()
         Me.PanelNC11 = New RenlevoControls.PanelNC()
         Me.SplitContainer1 = New System.Windows.Forms.SplitContainer()
         Me.PanelNC12 = New RenlevoControls.PanelNC()
@@ -489,11 +488,6 @@ Partial Class LineFormatFrm1
         Me.FormButton28.Name = "FormButton28"
         Me.Controls.Add(Me.FormButton28)
         '
-        '
-        'TabControlNC1
-        '
-        Me.TabControlNC1.Name = "TabControlNC1"
-        Me.Controls.Add(Me.TabControlNC1)
         '
         'PanelNC11
         '

@@ -10,27 +10,12 @@ Namespace ZENDEZO
         'Do not modify it using the code editor.
         <System.Diagnostics.DebuggerStepThrough()> _
         Private Sub InitializeComponent()
-        Me.LabelNC10 = New RenlevoControls.LabelNC()
-        Me.LabelNC11 = New RenlevoControls.LabelNC()
-        Me.LabelNC17 = New RenlevoControls.LabelNC()
-        Me.LabelNC18 = New RenlevoControls.LabelNC()
-        Me.LabelNC20 = New RenlevoControls.LabelNC()
-        Me.PanelNC2 = New RenlevoControls.PanelNC()
-        Me.PanelNC1 = New RenlevoControls.PanelNC()
-        Me.PanelNC9 = New RenlevoControls.PanelNC()
-        Me.LabelNC5 = New RenlevoControls.LabelNC()
-        Me.PanelNC10 = New RenlevoControls.PanelNC()
-        Me.LabelNC7 = New RenlevoControls.LabelNC()
-        Me.PanelNC18 = New RenlevoControls.PanelNC()
-        Me.LabelNC4 = New RenlevoControls.LabelNC()
-        Me.LabelNC1 = New RenlevoControls.LabelNC()
         Me._panelDataNoneNum = New RenlevoControls.PanelNC()
         Me._labelDataNum = New RenlevoControls.LabelNC()
         Me._labelNoneNum = New RenlevoControls.LabelNC()
         Me._panelDataNoneDate = New RenlevoControls.PanelNC()
         Me._labelNoneDate = New RenlevoControls.LabelNC()
         Me._labelDataDate = New RenlevoControls.LabelNC()
-        Me._contextEditNum = New System.Windows.Forms.ContextMenuStrip()
             Me._components = New System.ComponentModel.Container
             Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(NumberFormatFrm))
             Me.ErrorLabel = New RenlevoControls.LabelNC
@@ -1693,76 +1678,6 @@ Namespace ZENDEZO
             Me.ResultsFooterPanel.ResumeLayout(False)
             Me.ResultsFooterPanel.PerformLayout()
         '
-        'LabelNC10
-        '
-        Me.LabelNC10.Name = "LabelNC10"
-        Me.Controls.Add(Me.LabelNC10)
-        '
-        'LabelNC11
-        '
-        Me.LabelNC11.Name = "LabelNC11"
-        Me.Controls.Add(Me.LabelNC11)
-        '
-        'LabelNC17
-        '
-        Me.LabelNC17.Name = "LabelNC17"
-        Me.Controls.Add(Me.LabelNC17)
-        '
-        'LabelNC18
-        '
-        Me.LabelNC18.Name = "LabelNC18"
-        Me.Controls.Add(Me.LabelNC18)
-        '
-        'LabelNC20
-        '
-        Me.LabelNC20.Name = "LabelNC20"
-        Me.Controls.Add(Me.LabelNC20)
-        '
-        'PanelNC2
-        '
-        Me.PanelNC2.Name = "PanelNC2"
-        Me.Controls.Add(Me.PanelNC2)
-        '
-        'PanelNC1
-        '
-        Me.PanelNC1.Name = "PanelNC1"
-        Me.Controls.Add(Me.PanelNC1)
-        '
-        'PanelNC9
-        '
-        Me.PanelNC9.Name = "PanelNC9"
-        Me.Controls.Add(Me.PanelNC9)
-        '
-        'LabelNC5
-        '
-        Me.LabelNC5.Name = "LabelNC5"
-        Me.Controls.Add(Me.LabelNC5)
-        '
-        'PanelNC10
-        '
-        Me.PanelNC10.Name = "PanelNC10"
-        Me.Controls.Add(Me.PanelNC10)
-        '
-        'LabelNC7
-        '
-        Me.LabelNC7.Name = "LabelNC7"
-        Me.Controls.Add(Me.LabelNC7)
-        '
-        'PanelNC18
-        '
-        Me.PanelNC18.Name = "PanelNC18"
-        Me.Controls.Add(Me.PanelNC18)
-        '
-        'LabelNC4
-        '
-        Me.LabelNC4.Name = "LabelNC4"
-        Me.Controls.Add(Me.LabelNC4)
-        '
-        'LabelNC1
-        '
-        Me.LabelNC1.Name = "LabelNC1"
-        Me.Controls.Add(Me.LabelNC1)
-        '
         '_panelDataNoneNum
         '
         Me._panelDataNoneNum.Name = "_panelDataNoneNum"
@@ -1792,10 +1707,6 @@ Namespace ZENDEZO
         '
         Me._labelDataDate.Name = "_labelDataDate"
         Me.Controls.Add(Me._labelDataDate)
-        '
-        '_contextEditNum
-        '
-        Me._contextEditNum.Name = "_contextEditNum"
         '
         '
             Me.ResumeLayout(False)

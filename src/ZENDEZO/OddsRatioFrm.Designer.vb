@@ -8,9 +8,6 @@ Partial Class OddsRatioFrm
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me._mainTabs = New RenlevoControls.TabControlNC()
-        Me.PanelFormBack1 = New RENLEVO1.PanelFormBack()
-        Me.TabPage1 = New System.Windows.Forms.TabPage()
-        Me.TabPage2 = New System.Windows.Forms.TabPage()
         Me.TextBoxNC49 = New RenlevoControls.TextBoxNC()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(OddsRatioFrm))
         Me.PanelFormBack01 = New RenlevoControls.PanelFormBack()
@@ -927,21 +924,6 @@ Partial Class OddsRatioFrm
         '
         Me._mainTabs.Name = "_mainTabs"
         Me.Controls.Add(Me._mainTabs)
-        '
-        'PanelFormBack1
-        '
-        Me.PanelFormBack1.Name = "PanelFormBack1"
-        Me.Controls.Add(Me.PanelFormBack1)
-        '
-        'TabPage1
-        '
-        Me.TabPage1.Name = "TabPage1"
-        Me._mainTabs.Controls.Add(Me.TabPage1)
-        '
-        'TabPage2
-        '
-        Me.TabPage2.Name = "TabPage2"
-        Me._mainTabs.Controls.Add(Me.TabPage2)
         '
         'TextBoxNC49
         '

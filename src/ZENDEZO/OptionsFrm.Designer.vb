@@ -284,7 +284,6 @@ Partial Public NotInheritable Class OptionsFrm
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeOptionsDesigner()
         Me.TabControlNC1 = New RenlevoControls.TabControlNC()
-        Me.Context_Edit_ChiSquare = New System.Windows.Forms.ContextMenuStrip()
         Me.SecondarySpinBox = New RenlevoControls.SpinBoxNC()
         Me.SplitButton = New RenlevoControls.SplitButton()
         Me.panelFormBack = New RenlevoControls.PanelFormBack()
@@ -361,10 +360,6 @@ Partial Public NotInheritable Class OptionsFrm
         '
         Me.TabControlNC1.Name = "TabControlNC1"
         Me.Controls.Add(Me.TabControlNC1)
-        '
-        'Context_Edit_ChiSquare
-        '
-        Me.Context_Edit_ChiSquare.Name = "Context_Edit_ChiSquare"
         '
         'SecondarySpinBox
         '

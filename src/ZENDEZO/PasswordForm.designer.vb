@@ -114,7 +114,6 @@ Partial Class PasswordForm
     Private Sub InitializeComponent()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip()
-        Me.StatusStrip1 = New System.Windows.Forms.StatusStrip()
         Me.Menu_Help_PASSHomeHelp = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Help_PurchaseInfo = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Window_PASSHome = New System.Windows.Forms.ToolStripMenuItem()
@@ -133,7 +132,6 @@ Partial Class PasswordForm
         Me.NewButton = New RenlevoControls.ButtonOrange()
         Me.OpenButton = New RenlevoControls.ButtonOrange()
         Me.SaveButton = New RenlevoControls.ButtonOrange()
-        Me.PanelContextMenu = New System.Windows.Forms.ContextMenuStrip()
         Me.ExitMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.RateLabel = New RenlevoControls.LabelNC()
@@ -197,13 +195,6 @@ Partial Class PasswordForm
         'ContextMenuStrip1
         '
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
-        '
-        '
-        'StatusStrip1
-        '
-        Me.StatusStrip1.Name = "StatusStrip1"
-        Me.Controls.Add(Me.StatusStrip1)
-        '
         '
         'Menu_Help_PASSHomeHelp
         '
@@ -294,10 +285,6 @@ Partial Class PasswordForm
         '
         Me.SaveButton.Name = "SaveButton"
         Me.Controls.Add(Me.SaveButton)
-        '
-        'PanelContextMenu
-        '
-        Me.PanelContextMenu.Name = "PanelContextMenu"
         '
         'ExitMenuItem
         '

@@ -8,17 +8,6 @@ Partial Public NotInheritable Class SpreadFillDataFrm
     '''</summary>
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
-        Me.panelFormBack1 = New RenlevoControls.PanelFormBack()
-        Me.labelNc1 = New RenlevoControls.LabelNC()
-        Me.labelNc2 = New RenlevoControls.LabelNC()
-        Me.labelNc3 = New RenlevoControls.LabelNC()
-        Me.labelNc8 = New RenlevoControls.LabelNC()
-        Me.labelNc6 = New RenlevoControls.LabelNC()
-        Me.labelNc7 = New RenlevoControls.LabelNC()
-        Me.labelNc9 = New RenlevoControls.LabelNC()
-        Me.labelNc5 = New RenlevoControls.LabelNC()
-        Me.labelNc4 = New RenlevoControls.LabelNC()
-        Me.LabelNC18 = New RenlevoControls.LabelNC()
         Me.PrimaryButton = New RenlevoControls.ButtonNC()
         Me.SecondaryButton = New RenlevoControls.ButtonNC()
         Me.ThirdComboBox = New RenlevoControls.ComboBoxNC()
@@ -1062,61 +1051,6 @@ Partial Public NotInheritable Class SpreadFillDataFrm
         Me.SidePanel.ResumeLayout(False)
         Me.SidePanel.PerformLayout()
         Me.ContentPanel.ResumeLayout(False)
-        '
-        'panelFormBack1
-        '
-        Me.panelFormBack1.Name = "panelFormBack1"
-        Me.Controls.Add(Me.panelFormBack1)
-        '
-        'labelNc1
-        '
-        Me.labelNc1.Name = "labelNc1"
-        Me.Controls.Add(Me.labelNc1)
-        '
-        'labelNc2
-        '
-        Me.labelNc2.Name = "labelNc2"
-        Me.Controls.Add(Me.labelNc2)
-        '
-        'labelNc3
-        '
-        Me.labelNc3.Name = "labelNc3"
-        Me.Controls.Add(Me.labelNc3)
-        '
-        'labelNc8
-        '
-        Me.labelNc8.Name = "labelNc8"
-        Me.Controls.Add(Me.labelNc8)
-        '
-        'labelNc6
-        '
-        Me.labelNc6.Name = "labelNc6"
-        Me.Controls.Add(Me.labelNc6)
-        '
-        'labelNc7
-        '
-        Me.labelNc7.Name = "labelNc7"
-        Me.Controls.Add(Me.labelNc7)
-        '
-        'labelNc9
-        '
-        Me.labelNc9.Name = "labelNc9"
-        Me.Controls.Add(Me.labelNc9)
-        '
-        'labelNc5
-        '
-        Me.labelNc5.Name = "labelNc5"
-        Me.Controls.Add(Me.labelNc5)
-        '
-        'labelNc4
-        '
-        Me.labelNc4.Name = "labelNc4"
-        Me.Controls.Add(Me.labelNc4)
-        '
-        'LabelNC18
-        '
-        Me.LabelNC18.Name = "LabelNC18"
-        Me.Controls.Add(Me.LabelNC18)
         '
         '
         Me.ResumeLayout(False)

@@ -4,25 +4,6 @@ Partial Class SpreadPageSetupFrm
 
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
-        Me.labelNc12 = New RenlevoControls.LabelNC()
-        Me.labelNc11 = New RenlevoControls.LabelNC()
-        Me.labelNc10 = New RenlevoControls.LabelNC()
-        Me.labelNc9 = New RenlevoControls.LabelNC()
-        Me.labelNc8 = New RenlevoControls.LabelNC()
-        Me.labelNc6 = New RenlevoControls.LabelNC()
-        Me.headingUnderline2 = New RenlevoControls.HeadingUnderline()
-        Me.headingUnderline1 = New RenlevoControls.HeadingUnderline()
-        Me.labelNc1 = New RenlevoControls.LabelNC()
-        Me.headingUnderline3 = New RenlevoControls.HeadingUnderline()
-        Me.headingUnderline5 = New RenlevoControls.HeadingUnderline()
-        Me.headingUnderline4 = New RenlevoControls.HeadingUnderline()
-        Me.headingUnderline7 = New RenlevoControls.HeadingUnderline()
-        Me.headingUnderline6 = New RenlevoControls.HeadingUnderline()
-        Me.labelNc3 = New RenlevoControls.LabelNC()
-        Me.headingUnderline8 = New RenlevoControls.HeadingUnderline()
-        Me.labelNc2 = New RenlevoControls.LabelNC()
-        Me.labelNc4 = New RenlevoControls.LabelNC()
-        Me.headingUnderline9 = New RenlevoControls.HeadingUnderline()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(SpreadPageSetupFrm))
         Me.MainPanel = New RenlevoControls.PanelNC()
         Me.SaveButton = New RenlevoControls.ButtonNC()
@@ -1118,101 +1099,6 @@ Partial Class SpreadPageSetupFrm
         Me.BackPanel.ResumeLayout(False)
         Me.BorderPanel.ResumeLayout(False)
         Me.ToolbarPanel.ResumeLayout(False)
-        '
-        'labelNc12
-        '
-        Me.labelNc12.Name = "labelNc12"
-        Me.Controls.Add(Me.labelNc12)
-        '
-        'labelNc11
-        '
-        Me.labelNc11.Name = "labelNc11"
-        Me.Controls.Add(Me.labelNc11)
-        '
-        'labelNc10
-        '
-        Me.labelNc10.Name = "labelNc10"
-        Me.Controls.Add(Me.labelNc10)
-        '
-        'labelNc9
-        '
-        Me.labelNc9.Name = "labelNc9"
-        Me.Controls.Add(Me.labelNc9)
-        '
-        'labelNc8
-        '
-        Me.labelNc8.Name = "labelNc8"
-        Me.Controls.Add(Me.labelNc8)
-        '
-        'labelNc6
-        '
-        Me.labelNc6.Name = "labelNc6"
-        Me.Controls.Add(Me.labelNc6)
-        '
-        'headingUnderline2
-        '
-        Me.headingUnderline2.Name = "headingUnderline2"
-        Me.Controls.Add(Me.headingUnderline2)
-        '
-        'headingUnderline1
-        '
-        Me.headingUnderline1.Name = "headingUnderline1"
-        Me.Controls.Add(Me.headingUnderline1)
-        '
-        'labelNc1
-        '
-        Me.labelNc1.Name = "labelNc1"
-        Me.Controls.Add(Me.labelNc1)
-        '
-        'headingUnderline3
-        '
-        Me.headingUnderline3.Name = "headingUnderline3"
-        Me.Controls.Add(Me.headingUnderline3)
-        '
-        'headingUnderline5
-        '
-        Me.headingUnderline5.Name = "headingUnderline5"
-        Me.Controls.Add(Me.headingUnderline5)
-        '
-        'headingUnderline4
-        '
-        Me.headingUnderline4.Name = "headingUnderline4"
-        Me.Controls.Add(Me.headingUnderline4)
-        '
-        'headingUnderline7
-        '
-        Me.headingUnderline7.Name = "headingUnderline7"
-        Me.Controls.Add(Me.headingUnderline7)
-        '
-        'headingUnderline6
-        '
-        Me.headingUnderline6.Name = "headingUnderline6"
-        Me.Controls.Add(Me.headingUnderline6)
-        '
-        'labelNc3
-        '
-        Me.labelNc3.Name = "labelNc3"
-        Me.Controls.Add(Me.labelNc3)
-        '
-        'headingUnderline8
-        '
-        Me.headingUnderline8.Name = "headingUnderline8"
-        Me.Controls.Add(Me.headingUnderline8)
-        '
-        'labelNc2
-        '
-        Me.labelNc2.Name = "labelNc2"
-        Me.Controls.Add(Me.labelNc2)
-        '
-        'labelNc4
-        '
-        Me.labelNc4.Name = "labelNc4"
-        Me.Controls.Add(Me.labelNc4)
-        '
-        'headingUnderline9
-        '
-        Me.headingUnderline9.Name = "headingUnderline9"
-        Me.Controls.Add(Me.headingUnderline9)
         '
         '
         Me.ResumeLayout(False)

@@ -180,12 +180,8 @@ Partial Public NotInheritable Class SymbolFormatFrm
     'NOTE: The following procedure is required by the Windows Form Designer
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.Btn_Sym0 = New RenlevoControls.SplitButton()
-        Me.Btn_Sym100 = New RenlevoControls.SplitButton()
-        Me.Btn_Sym101 = New RenlevoControls.SplitButton()
         Me.label82 = New RenlevoControls.SplitButton()
         Me.label73 = New RenlevoControls.SplitButton()
-        Me.tabControlNC1 = New RenlevoControls.TabControlNC()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
         Me.CommandPanel = New RenlevoControls.PanelNC()
         Me.ButtonPanel = New RenlevoControls.PanelNC()
@@ -306,21 +302,6 @@ Partial Public NotInheritable Class SymbolFormatFrm
         Me.SplitButton = New RenlevoControls.SplitButton()
         Me.SuspendLayout()
         '
-        'Btn_Sym0
-        '
-        Me.Btn_Sym0.Name = "Btn_Sym0"
-        Me.Controls.Add(Me.Btn_Sym0)
-        '
-        'Btn_Sym100
-        '
-        Me.Btn_Sym100.Name = "Btn_Sym100"
-        Me.Controls.Add(Me.Btn_Sym100)
-        '
-        'Btn_Sym101
-        '
-        Me.Btn_Sym101.Name = "Btn_Sym101"
-        Me.Controls.Add(Me.Btn_Sym101)
-        '
         'label82
         '
         Me.label82.Name = "label82"
@@ -331,11 +312,6 @@ Partial Public NotInheritable Class SymbolFormatFrm
         Me.label73.Name = "label73"
         Me.Controls.Add(Me.label73)
         '
-        '
-        'tabControlNC1
-        '
-        Me.tabControlNC1.Name = "tabControlNC1"
-        Me.Controls.Add(Me.tabControlNC1)
         '
         'MenuStrip1
         '

@@ -7,11 +7,6 @@ Partial Public NotInheritable Class SymbolFrm
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
-        Me.PanelNC2 = New RenlevoControls.PanelNC()
-        Me.PanelNC4 = New RenlevoControls.PanelNC()
-        Me.LabelNC5 = New RenlevoControls.LabelNC()
-        Me.PanelNC1 = New RenlevoControls.PanelNC()
-        Me.LabelNC11 = New RenlevoControls.LabelNC()
         Me.ToolTip1 = New RenlevoControls.ToolTipNC()
         Me.DropDownButton1 = New RenlevoControls.DropDownButton()
         Me.Button3 = New RenlevoControls.ButtonNC()
@@ -800,31 +795,6 @@ Partial Public NotInheritable Class SymbolFrm
         Me.PanelBlueBorder3.ResumeLayout(False)
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.Panel1.ResumeLayout(False)
-        '
-        'PanelNC2
-        '
-        Me.PanelNC2.Name = "PanelNC2"
-        Me.Controls.Add(Me.PanelNC2)
-        '
-        'PanelNC4
-        '
-        Me.PanelNC4.Name = "PanelNC4"
-        Me.Controls.Add(Me.PanelNC4)
-        '
-        'LabelNC5
-        '
-        Me.LabelNC5.Name = "LabelNC5"
-        Me.Controls.Add(Me.LabelNC5)
-        '
-        'PanelNC1
-        '
-        Me.PanelNC1.Name = "PanelNC1"
-        Me.Controls.Add(Me.PanelNC1)
-        '
-        'LabelNC11
-        '
-        Me.LabelNC11.Name = "LabelNC11"
-        Me.Controls.Add(Me.LabelNC11)
         '
         '
         Me.ResumeLayout(False)

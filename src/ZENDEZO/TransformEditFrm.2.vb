@@ -102,7 +102,7 @@ Partial Public NotInheritable Class TransformEditFrm
 
         If GlobalSettings.CurrentUserInfo.IsScaled Then
             Call ImageFactory.DeactivateAero(Me, True)
-            SplitContainer1.SplitterDistance = ImageFactory.DPI(SplitContainer1.SplitterDistance)
+            MainSplitter.SplitterDistance = ImageFactory.DPI(MainSplitter.SplitterDistance)
             ' After DPI scaling the list is moved to sit 1 pixel below the type combo box.
             ListBox_Variables.Top = ComboBox_VariableType.Bottom + 1
         End If
@@ -261,18 +261,18 @@ Partial Public NotInheritable Class TransformEditFrm
 
         ' Menu states are worked out again on every opening, so they always match the current text
         ' and selection.
-        UndoToolStripMenuItem.Enabled = cTextBox_Value.CanUndo
-        RedoToolStripMenuItem.Enabled = cTextBox_Value.CanRedo
+        RedoMenuItem.Enabled = cTextBox_Value.CanUndo
+        UndoMenuItem.Enabled = cTextBox_Value.CanRedo
 
         Dim c As Boolean
 
         c = Not cTextBox_Value.SelectedText = ""
-        CutToolStripMenuItem.Enabled = c
-        CopyToolStripMenuItem.Enabled = c
-        DeleteToolStripMenuItem.Enabled = c
+        CutMenuItem.Enabled = c
+        CopyMenuItem.Enabled = c
+        DeleteMenuItem.Enabled = c
 
         c = Not cTextBox_Value.Text = ""
-        SelectAllToolStripMenuItem.Enabled = c
+        SelectAllMenuItem.Enabled = c
 
     End Sub
 

@@ -8,16 +8,8 @@ Partial Class TransformEditFrm
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.Panel1 = New RenlevoControls.PanelNC()
-        Me.SplitContainer1 = New System.Windows.Forms.SplitContainer()
         Me.Btn_Video = New RenlevoControls.ButtonOrange()
         Me.ContextMenuStrip_Formula = New System.Windows.Forms.ContextMenuStrip()
-        Me.RedoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.UndoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
-        Me.CutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.CopyToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.DeleteToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.SelectAllToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.CheckBox_Missing = New RenlevoControls.CheckBoxNC()
         Me.cTextBox_Value = New System.Windows.Forms.RichTextBox()
         Me.Label_ParameterNameTag = New RenlevoControls.LabelNC()
@@ -760,11 +752,6 @@ Partial Class TransformEditFrm
         Me.Panel1.Name = "Panel1"
         Me.Controls.Add(Me.Panel1)
         '
-        'SplitContainer1
-        '
-        Me.SplitContainer1.Name = "SplitContainer1"
-        Me.Controls.Add(Me.SplitContainer1)
-        '
         'Btn_Video
         '
         Me.Btn_Video.Name = "Btn_Video"
@@ -773,41 +760,6 @@ Partial Class TransformEditFrm
         'ContextMenuStrip_Formula
         '
         Me.ContextMenuStrip_Formula.Name = "ContextMenuStrip_Formula"
-        '
-        'RedoToolStripMenuItem
-        '
-        Me.ContextMenuStrip_Formula.Items.Add(Me.RedoToolStripMenuItem)
-        Me.RedoToolStripMenuItem.Name = "RedoToolStripMenuItem"
-        '
-        'UndoToolStripMenuItem
-        '
-        Me.ContextMenuStrip_Formula.Items.Add(Me.UndoToolStripMenuItem)
-        Me.UndoToolStripMenuItem.Name = "UndoToolStripMenuItem"
-        '
-        'ToolStripSeparator1
-        '
-        Me.ContextMenuStrip_Formula.Items.Add(Me.ToolStripSeparator1)
-        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
-        '
-        'CutToolStripMenuItem
-        '
-        Me.ContextMenuStrip_Formula.Items.Add(Me.CutToolStripMenuItem)
-        Me.CutToolStripMenuItem.Name = "CutToolStripMenuItem"
-        '
-        'CopyToolStripMenuItem
-        '
-        Me.ContextMenuStrip_Formula.Items.Add(Me.CopyToolStripMenuItem)
-        Me.CopyToolStripMenuItem.Name = "CopyToolStripMenuItem"
-        '
-        'DeleteToolStripMenuItem
-        '
-        Me.ContextMenuStrip_Formula.Items.Add(Me.DeleteToolStripMenuItem)
-        Me.DeleteToolStripMenuItem.Name = "DeleteToolStripMenuItem"
-        '
-        'SelectAllToolStripMenuItem
-        '
-        Me.ContextMenuStrip_Formula.Items.Add(Me.SelectAllToolStripMenuItem)
-        Me.SelectAllToolStripMenuItem.Name = "SelectAllToolStripMenuItem"
         '
         '
         Me.Controls.Add(Me.FormBackPanel)

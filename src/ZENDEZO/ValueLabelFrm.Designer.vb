@@ -7,24 +7,6 @@ Partial Public NotInheritable Class ValueLabelFrm
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.Context_Edit = New System.Windows.Forms.ContextMenuStrip()
-        Me.TabControlNC1 = New RenlevoControls.TabControlNC()
-        Me.HeadingUnderline1 = New RenlevoControls.HeadingUnderline()
-        Me.LabelNC4 = New RenlevoControls.LabelNC()
-        Me.HeadingUnderline3 = New RenlevoControls.HeadingUnderline()
-        Me.PanelNC2 = New RenlevoControls.PanelNC()
-        Me.PanelNC3 = New RenlevoControls.PanelNC()
-        Me.PanelNC1 = New RenlevoControls.PanelNC()
-        Me.HeadingUnderline2 = New RenlevoControls.HeadingUnderline()
-        Me.PanelNC4 = New RenlevoControls.PanelNC()
-        Me.LabelNC3 = New RenlevoControls.LabelNC()
-        Me.LabelNC1 = New RenlevoControls.LabelNC()
-        Me.panelFormBack1 = New RenlevoControls.PanelFormBack()
-        Me.panelBlueBorder1 = New RenlevoControls.PanelBlueBorder()
-        Me.labelNc2 = New RenlevoControls.LabelNC()
-        Me.tabPage1 = New System.Windows.Forms.TabPage()
-        Me.tabPage2 = New System.Windows.Forms.TabPage()
-        Me.tabPage3 = New System.Windows.Forms.TabPage()
         Me.listBoxVlListName = New RenlevoControls.ListBoxNC()
         Me.btnFileBrowse = New RenlevoControls.ButtonNC()
         Me._components = New System.ComponentModel.Container()
@@ -873,95 +855,6 @@ Partial Public NotInheritable Class ValueLabelFrm
         Me.FifthPanel.ResumeLayout(False)
         Me.FifthPanel.PerformLayout()
         Me.ContentPanel.ResumeLayout(False)
-        '
-        'Context_Edit
-        '
-        Me.Context_Edit.Name = "Context_Edit"
-        '
-        'TabControlNC1
-        '
-        Me.TabControlNC1.Name = "TabControlNC1"
-        Me.Controls.Add(Me.TabControlNC1)
-        '
-        'HeadingUnderline1
-        '
-        Me.HeadingUnderline1.Name = "HeadingUnderline1"
-        Me.Controls.Add(Me.HeadingUnderline1)
-        '
-        'LabelNC4
-        '
-        Me.LabelNC4.Name = "LabelNC4"
-        Me.Controls.Add(Me.LabelNC4)
-        '
-        'HeadingUnderline3
-        '
-        Me.HeadingUnderline3.Name = "HeadingUnderline3"
-        Me.Controls.Add(Me.HeadingUnderline3)
-        '
-        'PanelNC2
-        '
-        Me.PanelNC2.Name = "PanelNC2"
-        Me.Controls.Add(Me.PanelNC2)
-        '
-        'PanelNC3
-        '
-        Me.PanelNC3.Name = "PanelNC3"
-        Me.Controls.Add(Me.PanelNC3)
-        '
-        'PanelNC1
-        '
-        Me.PanelNC1.Name = "PanelNC1"
-        Me.Controls.Add(Me.PanelNC1)
-        '
-        'HeadingUnderline2
-        '
-        Me.HeadingUnderline2.Name = "HeadingUnderline2"
-        Me.Controls.Add(Me.HeadingUnderline2)
-        '
-        'PanelNC4
-        '
-        Me.PanelNC4.Name = "PanelNC4"
-        Me.Controls.Add(Me.PanelNC4)
-        '
-        'LabelNC3
-        '
-        Me.LabelNC3.Name = "LabelNC3"
-        Me.Controls.Add(Me.LabelNC3)
-        '
-        'LabelNC1
-        '
-        Me.LabelNC1.Name = "LabelNC1"
-        Me.Controls.Add(Me.LabelNC1)
-        '
-        'panelFormBack1
-        '
-        Me.panelFormBack1.Name = "panelFormBack1"
-        Me.Controls.Add(Me.panelFormBack1)
-        '
-        'panelBlueBorder1
-        '
-        Me.panelBlueBorder1.Name = "panelBlueBorder1"
-        Me.Controls.Add(Me.panelBlueBorder1)
-        '
-        'labelNc2
-        '
-        Me.labelNc2.Name = "labelNc2"
-        Me.Controls.Add(Me.labelNc2)
-        '
-        'tabPage1
-        '
-        Me.tabPage1.Name = "tabPage1"
-        Me.TabControlNC1.Controls.Add(Me.tabPage1)
-        '
-        'tabPage2
-        '
-        Me.tabPage2.Name = "tabPage2"
-        Me.TabControlNC1.Controls.Add(Me.tabPage2)
-        '
-        'tabPage3
-        '
-        Me.tabPage3.Name = "tabPage3"
-        Me.TabControlNC1.Controls.Add(Me.tabPage3)
         '
         'listBoxVlListName
         '

@@ -160,7 +160,6 @@ Partial Public NotInheritable Class ValuesFrm
     'NOTE: The following procedure is required by the Windows Form Designer
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.SpinBoxNC100 = New RenlevoControls.SpinBoxNC()
         Me.SpinBoxNC98 = New RenlevoControls.SpinBoxNC()
         Me.SpinBoxNC95 = New RenlevoControls.SpinBoxNC()
         Me.SpinBoxNC92 = New RenlevoControls.SpinBoxNC()
@@ -171,7 +170,6 @@ Partial Public NotInheritable Class ValuesFrm
         Me.SpinBoxNC0 = New RenlevoControls.SpinBoxNC()
         Me.Radio_MultiColors = New RenlevoControls.RadioButtonNC()
         Me.Radio_SingleColor = New RenlevoControls.RadioButtonNC()
-        Me.tabControlNC1 = New RenlevoControls.TabControlNC()
         Me.RefreshTimer = New System.Windows.Forms.Timer()
         Me.InnerPanel4 = New RenlevoControls.PanelNC()
         Me.InnerPanel3 = New RenlevoControls.PanelNC()
@@ -272,11 +270,6 @@ Partial Public NotInheritable Class ValuesFrm
         Me.SpinBox53 = New RenlevoControls.SpinBoxNC()
         Me.SuspendLayout()
         '
-        'SpinBoxNC100
-        '
-        Me.SpinBoxNC100.Name = "SpinBoxNC100"
-        Me.Controls.Add(Me.SpinBoxNC100)
-        '
         'SpinBoxNC98
         '
         Me.SpinBoxNC98.Name = "SpinBoxNC98"
@@ -327,11 +320,6 @@ Partial Public NotInheritable Class ValuesFrm
         Me.Radio_SingleColor.Name = "Radio_SingleColor"
         Me.Controls.Add(Me.Radio_SingleColor)
         '
-        '
-        'tabControlNC1
-        '
-        Me.tabControlNC1.Name = "tabControlNC1"
-        Me.Controls.Add(Me.tabControlNC1)
         '
         'RefreshTimer
         '

@@ -6,13 +6,6 @@ Partial Class VarSelFrm
 
     <System.Diagnostics.DebuggerStepThrough()> _
         Private Sub InitializeComponent()
-        Me.PanelBlueBorder1 = New RenlevoControls.PanelBlueBorder()
-        Me.Btn_MoveUp = New RenlevoControls.ButtonNC()
-        Me.Btn_MoveDown = New RenlevoControls.ButtonNC()
-        Me.ToolStripMenuItem4 = New System.Windows.Forms.ToolStripSeparator()
-        Me.MenuEdit = New System.Windows.Forms.MenuStrip()
-        Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
-        Me.preview = New FarPoint.Win.Spread.FpSpread()
         Me.ViewMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SelectionListBox = New RenlevoControls.ListBoxNC()
         Me.FormBackPanel = New RenlevoControls.PanelFormBack()
@@ -1058,41 +1051,6 @@ Partial Class VarSelFrm
         Me.OptionsPanel.PerformLayout()
         Me.ContextMenuStrip.ResumeLayout(False)
         Me.ContextMenuStrip.PerformLayout()
-        '
-        'PanelBlueBorder1
-        '
-        Me.PanelBlueBorder1.Name = "PanelBlueBorder1"
-        Me.Controls.Add(Me.PanelBlueBorder1)
-        '
-        'Btn_MoveUp
-        '
-        Me.Btn_MoveUp.Name = "Btn_MoveUp"
-        Me.Controls.Add(Me.Btn_MoveUp)
-        '
-        'Btn_MoveDown
-        '
-        Me.Btn_MoveDown.Name = "Btn_MoveDown"
-        Me.Controls.Add(Me.Btn_MoveDown)
-        '
-        'ToolStripMenuItem4
-        '
-        Me.ToolbarMenuStrip.Items.Add(Me.ToolStripMenuItem4)
-        Me.ToolStripMenuItem4.Name = "ToolStripMenuItem4"
-        '
-        'MenuEdit
-        '
-        Me.MenuEdit.Name = "MenuEdit"
-        Me.Controls.Add(Me.MenuEdit)
-        '
-        'MenuStrip1
-        '
-        Me.MenuStrip1.Name = "MenuStrip1"
-        Me.Controls.Add(Me.MenuStrip1)
-        '
-        'preview
-        '
-        Me.preview.Name = "preview"
-        Me.Controls.Add(Me.preview)
         '
         'ViewMenuItem
         '
