@@ -118,40 +118,48 @@ Partial Public NotInheritable Class HelpSystemUpdaterFrm
         'CheckButton
         '
         Me.CheckButton.Name = "CheckButton"
+        Me.CheckButton.Location = New System.Drawing.Point(10, 10)
         Me.Controls.Add(Me.CheckButton)
         '
         'NotNowButton
         '
         Me.NotNowButton.Name = "NotNowButton"
+        Me.NotNowButton.Location = New System.Drawing.Point(10, 40)
         Me.Controls.Add(Me.NotNowButton)
         '
         'ProceedButton
         '
         Me.ProceedButton.Name = "ProceedButton"
+        Me.ProceedButton.Location = New System.Drawing.Point(10, 70)
         Me.Controls.Add(Me.ProceedButton)
         '
         'InstallButton
         '
         Me.InstallButton.Name = "InstallButton"
+        Me.InstallButton.Location = New System.Drawing.Point(10, 100)
         Me.Controls.Add(Me.InstallButton)
         '
         'ReviewButton
         '
         Me.ReviewButton.Name = "ReviewButton"
+        Me.ReviewButton.Location = New System.Drawing.Point(10, 130)
         Me.Controls.Add(Me.ReviewButton)
         '
         'SkipButton
         '
         Me.SkipButton.Name = "SkipButton"
+        Me.SkipButton.Location = New System.Drawing.Point(10, 160)
         Me.Controls.Add(Me.SkipButton)
         '
         'LaterButton
         '
         Me.LaterButton.Name = "LaterButton"
+        Me.LaterButton.Location = New System.Drawing.Point(10, 190)
         Me.Controls.Add(Me.LaterButton)
         '
         'HelpSystemUpdaterFrm
         '
+        Me.ClientSize = New System.Drawing.Size(170, 230)
         Me.Name = "HelpSystemUpdaterFrm"
         Me.ResumeLayout(False)
     End Sub

@@ -359,360 +359,432 @@ Partial Public NotInheritable Class OptionsFrm
         'TabControlNC1
         '
         Me.TabControlNC1.Name = "TabControlNC1"
+        Me.TabControlNC1.Location = New System.Drawing.Point(10, 10)
         Me.Controls.Add(Me.TabControlNC1)
         '
         'SecondarySpinBox
         '
         Me.SecondarySpinBox.Name = "SecondarySpinBox"
+        Me.SecondarySpinBox.Location = New System.Drawing.Point(10, 40)
         Me.Controls.Add(Me.SecondarySpinBox)
         '
         'SplitButton
         '
         Me.SplitButton.Name = "SplitButton"
+        Me.SplitButton.Location = New System.Drawing.Point(10, 70)
         Me.Controls.Add(Me.SplitButton)
         '
         'panelFormBack
         '
         Me.panelFormBack.Name = "panelFormBack"
+        Me.panelFormBack.Location = New System.Drawing.Point(10, 100)
         Me.Controls.Add(Me.panelFormBack)
         '
         'Label02
         '
         Me.Label02.Name = "Label02"
+        Me.Label02.Location = New System.Drawing.Point(10, 130)
         Me.Controls.Add(Me.Label02)
         '
         'Label03
         '
         Me.Label03.Name = "Label03"
+        Me.Label03.Location = New System.Drawing.Point(10, 160)
         Me.Controls.Add(Me.Label03)
         '
         'CheckBox01
         '
         Me.CheckBox01.Name = "CheckBox01"
+        Me.CheckBox01.Location = New System.Drawing.Point(10, 190)
         Me.Controls.Add(Me.CheckBox01)
         '
         'Label07
         '
         Me.Label07.Name = "Label07"
+        Me.Label07.Location = New System.Drawing.Point(10, 220)
         Me.Controls.Add(Me.Label07)
         '
         'Label08
         '
         Me.Label08.Name = "Label08"
+        Me.Label08.Location = New System.Drawing.Point(10, 250)
         Me.Controls.Add(Me.Label08)
         '
         'Label09
         '
         Me.Label09.Name = "Label09"
+        Me.Label09.Location = New System.Drawing.Point(10, 280)
         Me.Controls.Add(Me.Label09)
         '
         'Button01
         '
         Me.Button01.Name = "Button01"
+        Me.Button01.Location = New System.Drawing.Point(10, 310)
         Me.Controls.Add(Me.Button01)
         '
         'Button02
         '
         Me.Button02.Name = "Button02"
+        Me.Button02.Location = New System.Drawing.Point(10, 340)
         Me.Controls.Add(Me.Button02)
         '
         'CheckBox02
         '
         Me.CheckBox02.Name = "CheckBox02"
+        Me.CheckBox02.Location = New System.Drawing.Point(10, 370)
         Me.Controls.Add(Me.CheckBox02)
         '
         'CheckBox03
         '
         Me.CheckBox03.Name = "CheckBox03"
+        Me.CheckBox03.Location = New System.Drawing.Point(10, 400)
         Me.Controls.Add(Me.CheckBox03)
         '
         'SpinBox01
         '
         Me.SpinBox01.Name = "SpinBox01"
+        Me.SpinBox01.Location = New System.Drawing.Point(10, 430)
         Me.Controls.Add(Me.SpinBox01)
         '
         'CheckBox04
         '
         Me.CheckBox04.Name = "CheckBox04"
+        Me.CheckBox04.Location = New System.Drawing.Point(10, 460)
         Me.Controls.Add(Me.CheckBox04)
         '
         'CheckBox05
         '
         Me.CheckBox05.Name = "CheckBox05"
+        Me.CheckBox05.Location = New System.Drawing.Point(10, 490)
         Me.Controls.Add(Me.CheckBox05)
         '
         'Label11
         '
         Me.Label11.Name = "Label11"
+        Me.Label11.Location = New System.Drawing.Point(10, 520)
         Me.Controls.Add(Me.Label11)
         '
         'SpinBox02
         '
         Me.SpinBox02.Name = "SpinBox02"
+        Me.SpinBox02.Location = New System.Drawing.Point(10, 550)
         Me.Controls.Add(Me.SpinBox02)
         '
         'SpinBox03
         '
         Me.SpinBox03.Name = "SpinBox03"
+        Me.SpinBox03.Location = New System.Drawing.Point(10, 580)
         Me.Controls.Add(Me.SpinBox03)
         '
         'SpinBox04
         '
         Me.SpinBox04.Name = "SpinBox04"
+        Me.SpinBox04.Location = New System.Drawing.Point(160, 10)
         Me.Controls.Add(Me.SpinBox04)
         '
         'SpinBox05
         '
         Me.SpinBox05.Name = "SpinBox05"
+        Me.SpinBox05.Location = New System.Drawing.Point(160, 40)
         Me.Controls.Add(Me.SpinBox05)
         '
         'SpinBox06
         '
         Me.SpinBox06.Name = "SpinBox06"
+        Me.SpinBox06.Location = New System.Drawing.Point(160, 70)
         Me.Controls.Add(Me.SpinBox06)
         '
         'CheckBox06
         '
         Me.CheckBox06.Name = "CheckBox06"
+        Me.CheckBox06.Location = New System.Drawing.Point(160, 100)
         Me.Controls.Add(Me.CheckBox06)
         '
         'Button03
         '
         Me.Button03.Name = "Button03"
+        Me.Button03.Location = New System.Drawing.Point(160, 130)
         Me.Controls.Add(Me.Button03)
         '
         'Button04
         '
         Me.Button04.Name = "Button04"
+        Me.Button04.Location = New System.Drawing.Point(160, 160)
         Me.Controls.Add(Me.Button04)
         '
         'SpinBox3
         '
         Me.SpinBox3.Name = "SpinBox3"
+        Me.SpinBox3.Location = New System.Drawing.Point(160, 190)
         Me.Controls.Add(Me.SpinBox3)
         '
         'CheckBox22
         '
         Me.CheckBox22.Name = "CheckBox22"
+        Me.CheckBox22.Location = New System.Drawing.Point(160, 220)
         Me.Controls.Add(Me.CheckBox22)
         '
         'CheckBox12
         '
         Me.CheckBox12.Name = "CheckBox12"
+        Me.CheckBox12.Location = New System.Drawing.Point(160, 250)
         Me.Controls.Add(Me.CheckBox12)
         '
         'CheckBox4
         '
         Me.CheckBox4.Name = "CheckBox4"
+        Me.CheckBox4.Location = New System.Drawing.Point(160, 280)
         Me.Controls.Add(Me.CheckBox4)
         '
         'CheckBox52
         '
         Me.CheckBox52.Name = "CheckBox52"
+        Me.CheckBox52.Location = New System.Drawing.Point(160, 310)
         Me.Controls.Add(Me.CheckBox52)
         '
         'CheckBox3
         '
         Me.CheckBox3.Name = "CheckBox3"
+        Me.CheckBox3.Location = New System.Drawing.Point(160, 340)
         Me.Controls.Add(Me.CheckBox3)
         '
         'CheckBox32
         '
         Me.CheckBox32.Name = "CheckBox32"
+        Me.CheckBox32.Location = New System.Drawing.Point(160, 370)
         Me.Controls.Add(Me.CheckBox32)
         '
         'CheckBox6
         '
         Me.CheckBox6.Name = "CheckBox6"
+        Me.CheckBox6.Location = New System.Drawing.Point(160, 400)
         Me.Controls.Add(Me.CheckBox6)
         '
         'CheckBox1
         '
         Me.CheckBox1.Name = "CheckBox1"
+        Me.CheckBox1.Location = New System.Drawing.Point(160, 430)
         Me.Controls.Add(Me.CheckBox1)
         '
         'CheckBox8
         '
         Me.CheckBox8.Name = "CheckBox8"
+        Me.CheckBox8.Location = New System.Drawing.Point(160, 460)
         Me.Controls.Add(Me.CheckBox8)
         '
         'CheckBox2
         '
         Me.CheckBox2.Name = "CheckBox2"
+        Me.CheckBox2.Location = New System.Drawing.Point(160, 490)
         Me.Controls.Add(Me.CheckBox2)
         '
         'CheckBox42
         '
         Me.CheckBox42.Name = "CheckBox42"
+        Me.CheckBox42.Location = New System.Drawing.Point(160, 520)
         Me.Controls.Add(Me.CheckBox42)
         '
         'CheckBox5
         '
         Me.CheckBox5.Name = "CheckBox5"
+        Me.CheckBox5.Location = New System.Drawing.Point(160, 550)
         Me.Controls.Add(Me.CheckBox5)
         '
         'CheckBox62
         '
         Me.CheckBox62.Name = "CheckBox62"
+        Me.CheckBox62.Location = New System.Drawing.Point(160, 580)
         Me.Controls.Add(Me.CheckBox62)
         '
         'CheckBox7
         '
         Me.CheckBox7.Name = "CheckBox7"
+        Me.CheckBox7.Location = New System.Drawing.Point(310, 10)
         Me.Controls.Add(Me.CheckBox7)
         '
         'ComboBox1
         '
         Me.ComboBox1.Name = "ComboBox1"
+        Me.ComboBox1.Location = New System.Drawing.Point(310, 40)
         Me.Controls.Add(Me.ComboBox1)
         '
         'Button5
         '
         Me.Button5.Name = "Button5"
+        Me.Button5.Location = New System.Drawing.Point(310, 70)
         Me.Controls.Add(Me.Button5)
         '
         'Label7
         '
         Me.Label7.Name = "Label7"
+        Me.Label7.Location = New System.Drawing.Point(310, 100)
         Me.Controls.Add(Me.Label7)
         '
         'Button1
         '
         Me.Button1.Name = "Button1"
+        Me.Button1.Location = New System.Drawing.Point(310, 130)
         Me.Controls.Add(Me.Button1)
         '
         'Button2
         '
         Me.Button2.Name = "Button2"
+        Me.Button2.Location = New System.Drawing.Point(310, 160)
         Me.Controls.Add(Me.Button2)
         '
         'Button3
         '
         Me.Button3.Name = "Button3"
+        Me.Button3.Location = New System.Drawing.Point(310, 190)
         Me.Controls.Add(Me.Button3)
         '
         'Button4
         '
         Me.Button4.Name = "Button4"
+        Me.Button4.Location = New System.Drawing.Point(310, 220)
         Me.Controls.Add(Me.Button4)
         '
         'Button6
         '
         Me.Button6.Name = "Button6"
+        Me.Button6.Location = New System.Drawing.Point(310, 250)
         Me.Controls.Add(Me.Button6)
         '
         'ComboBox4
         '
         Me.ComboBox4.Name = "ComboBox4"
+        Me.ComboBox4.Location = New System.Drawing.Point(310, 280)
         Me.Controls.Add(Me.ComboBox4)
         '
         'ComboBox3
         '
         Me.ComboBox3.Name = "ComboBox3"
+        Me.ComboBox3.Location = New System.Drawing.Point(310, 310)
         Me.Controls.Add(Me.ComboBox3)
         '
         'ComboBox5
         '
         Me.ComboBox5.Name = "ComboBox5"
+        Me.ComboBox5.Location = New System.Drawing.Point(310, 340)
         Me.Controls.Add(Me.ComboBox5)
         '
         'ComboBox2
         '
         Me.ComboBox2.Name = "ComboBox2"
+        Me.ComboBox2.Location = New System.Drawing.Point(310, 370)
         Me.Controls.Add(Me.ComboBox2)
         '
         'ComboBox6
         '
         Me.ComboBox6.Name = "ComboBox6"
+        Me.ComboBox6.Location = New System.Drawing.Point(310, 400)
         Me.Controls.Add(Me.ComboBox6)
         '
         'TextBox1
         '
         Me.TextBox1.Name = "TextBox1"
+        Me.TextBox1.Location = New System.Drawing.Point(310, 430)
         Me.Controls.Add(Me.TextBox1)
         '
         'SpinBox5
         '
         Me.SpinBox5.Name = "SpinBox5"
+        Me.SpinBox5.Location = New System.Drawing.Point(310, 460)
         Me.Controls.Add(Me.SpinBox5)
         '
         'SpinBox4
         '
         Me.SpinBox4.Name = "SpinBox4"
+        Me.SpinBox4.Location = New System.Drawing.Point(310, 490)
         Me.Controls.Add(Me.SpinBox4)
         '
         'SpinBox1
         '
         Me.SpinBox1.Name = "SpinBox1"
+        Me.SpinBox1.Location = New System.Drawing.Point(310, 520)
         Me.Controls.Add(Me.SpinBox1)
         '
         'SpinBox2
         '
         Me.SpinBox2.Name = "SpinBox2"
+        Me.SpinBox2.Location = New System.Drawing.Point(310, 550)
         Me.Controls.Add(Me.SpinBox2)
         '
         'SpinBox22
         '
         Me.SpinBox22.Name = "SpinBox22"
+        Me.SpinBox22.Location = New System.Drawing.Point(310, 580)
         Me.Controls.Add(Me.SpinBox22)
         '
         'SpinBox12
         '
         Me.SpinBox12.Name = "SpinBox12"
+        Me.SpinBox12.Location = New System.Drawing.Point(460, 10)
         Me.Controls.Add(Me.SpinBox12)
         '
         'SpinBox32
         '
         Me.SpinBox32.Name = "SpinBox32"
+        Me.SpinBox32.Location = New System.Drawing.Point(460, 40)
         Me.Controls.Add(Me.SpinBox32)
         '
         'SpinBox42
         '
         Me.SpinBox42.Name = "SpinBox42"
+        Me.SpinBox42.Location = New System.Drawing.Point(460, 70)
         Me.Controls.Add(Me.SpinBox42)
         '
         'SplitButton4
         '
         Me.SplitButton4.Name = "SplitButton4"
+        Me.SplitButton4.Location = New System.Drawing.Point(460, 100)
         Me.Controls.Add(Me.SplitButton4)
         '
         'SplitButton1
         '
         Me.SplitButton1.Name = "SplitButton1"
+        Me.SplitButton1.Location = New System.Drawing.Point(460, 130)
         Me.Controls.Add(Me.SplitButton1)
         '
         'SplitButton3
         '
         Me.SplitButton3.Name = "SplitButton3"
+        Me.SplitButton3.Location = New System.Drawing.Point(460, 160)
         Me.Controls.Add(Me.SplitButton3)
         '
         'SplitButton2
         '
         Me.SplitButton2.Name = "SplitButton2"
+        Me.SplitButton2.Location = New System.Drawing.Point(460, 190)
         Me.Controls.Add(Me.SplitButton2)
         '
         'Label9
         '
         Me.Label9.Name = "Label9"
+        Me.Label9.Location = New System.Drawing.Point(460, 220)
         Me.Controls.Add(Me.Label9)
         '
         'ComboBox7
         '
         Me.ComboBox7.Name = "ComboBox7"
+        Me.ComboBox7.Location = New System.Drawing.Point(460, 250)
         Me.Controls.Add(Me.ComboBox7)
         '
         'UpdateLabel
         '
         Me.UpdateLabel.Name = "UpdateLabel"
+        Me.UpdateLabel.Location = New System.Drawing.Point(460, 280)
         Me.Controls.Add(Me.UpdateLabel)
         '
         'Label1
         '
         Me.Label1.Name = "Label1"
+        Me.Label1.Location = New System.Drawing.Point(460, 310)
         Me.Controls.Add(Me.Label1)
         '
         'OptionsFrm
         '
+        Me.ClientSize = New System.Drawing.Size(620, 620)
         Me.Name = "OptionsFrm"
         Me.ResumeLayout(False)
     End Sub

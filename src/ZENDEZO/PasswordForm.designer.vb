@@ -190,6 +190,7 @@ Partial Class PasswordForm
         'MenuStrip1
         '
         Me.MenuStrip1.Name = "MenuStrip1"
+        Me.MenuStrip1.Location = New System.Drawing.Point(10, 10)
         Me.Controls.Add(Me.MenuStrip1)
         '
         'ContextMenuStrip1
@@ -224,6 +225,7 @@ Partial Class PasswordForm
         'CurrentButton
         '
         Me.CurrentButton.Name = "CurrentButton"
+        Me.CurrentButton.Location = New System.Drawing.Point(10, 40)
         Me.Controls.Add(Me.CurrentButton)
         '
         'Menu_Help_Support
@@ -249,6 +251,7 @@ Partial Class PasswordForm
         'MainMenu
         '
         Me.MainMenu.Name = "MainMenu"
+        Me.MainMenu.Location = New System.Drawing.Point(10, 70)
         Me.Controls.Add(Me.MainMenu)
         '
         'FavoritesMenuItem
@@ -259,31 +262,37 @@ Partial Class PasswordForm
         'FavoritesButton
         '
         Me.FavoritesButton.Name = "FavoritesButton"
+        Me.FavoritesButton.Location = New System.Drawing.Point(10, 100)
         Me.Controls.Add(Me.FavoritesButton)
         '
         'RecentButton
         '
         Me.RecentButton.Name = "RecentButton"
+        Me.RecentButton.Location = New System.Drawing.Point(10, 130)
         Me.Controls.Add(Me.RecentButton)
         '
         'ToolPanel
         '
         Me.ToolPanel.Name = "ToolPanel"
+        Me.ToolPanel.Location = New System.Drawing.Point(10, 160)
         Me.Controls.Add(Me.ToolPanel)
         '
         'NewButton
         '
         Me.NewButton.Name = "NewButton"
+        Me.NewButton.Location = New System.Drawing.Point(10, 190)
         Me.Controls.Add(Me.NewButton)
         '
         'OpenButton
         '
         Me.OpenButton.Name = "OpenButton"
+        Me.OpenButton.Location = New System.Drawing.Point(10, 220)
         Me.Controls.Add(Me.OpenButton)
         '
         'SaveButton
         '
         Me.SaveButton.Name = "SaveButton"
+        Me.SaveButton.Location = New System.Drawing.Point(10, 250)
         Me.Controls.Add(Me.SaveButton)
         '
         'ExitMenuItem
@@ -299,6 +308,7 @@ Partial Class PasswordForm
         'RateLabel
         '
         Me.RateLabel.Name = "RateLabel"
+        Me.RateLabel.Location = New System.Drawing.Point(10, 280)
         Me.Controls.Add(Me.RateLabel)
         '
         'AboutMenuItem
@@ -312,71 +322,85 @@ Partial Class PasswordForm
         'Opts_SplitMainSndPnl
         '
         Me.Opts_SplitMainSndPnl.Name = "Opts_SplitMainSndPnl"
+        Me.Opts_SplitMainSndPnl.Location = New System.Drawing.Point(10, 310)
         Me.Controls.Add(Me.Opts_SplitMainSndPnl)
         '
         'PanelSlot01
         '
         Me.PanelSlot01.Name = "PanelSlot01"
+        Me.PanelSlot01.Location = New System.Drawing.Point(10, 340)
         Me.Controls.Add(Me.PanelSlot01)
         '
         'DataEntrySearchCombo
         '
         Me.DataEntrySearchCombo.Name = "DataEntrySearchCombo"
+        Me.DataEntrySearchCombo.Location = New System.Drawing.Point(10, 370)
         Me.Controls.Add(Me.DataEntrySearchCombo)
         '
         'DataEntrySearchBtn
         '
         Me.DataEntrySearchBtn.Name = "DataEntrySearchBtn"
+        Me.DataEntrySearchBtn.Location = New System.Drawing.Point(10, 400)
         Me.Controls.Add(Me.DataEntrySearchBtn)
         '
         'Trv_MainTree
         '
         Me.Trv_MainTree.Name = "Trv_MainTree"
+        Me.Trv_MainTree.Location = New System.Drawing.Point(10, 430)
         Me.Controls.Add(Me.Trv_MainTree)
         '
         'NextButton
         '
         Me.NextButton.Name = "NextButton"
+        Me.NextButton.Location = New System.Drawing.Point(10, 460)
         Me.Controls.Add(Me.NextButton)
         '
         'Pic_AprioriBkgd
         '
         Me.Pic_AprioriBkgd.Name = "Pic_AprioriBkgd"
+        Me.Pic_AprioriBkgd.Location = New System.Drawing.Point(10, 490)
         Me.Controls.Add(Me.Pic_AprioriBkgd)
         '
         'Btn_Apriori
         '
         Me.Btn_Apriori.Name = "Btn_Apriori"
+        Me.Btn_Apriori.Location = New System.Drawing.Point(10, 520)
         Me.Controls.Add(Me.Btn_Apriori)
         '
         'Pic_NCTreeBkgd
         '
         Me.Pic_NCTreeBkgd.Name = "Pic_NCTreeBkgd"
+        Me.Pic_NCTreeBkgd.Location = New System.Drawing.Point(10, 550)
         Me.Controls.Add(Me.Pic_NCTreeBkgd)
         '
         'Pic_NavToolStripBkgd
         '
         Me.Pic_NavToolStripBkgd.Name = "Pic_NavToolStripBkgd"
+        Me.Pic_NavToolStripBkgd.Location = New System.Drawing.Point(10, 580)
         Me.Controls.Add(Me.Pic_NavToolStripBkgd)
         '
         'ActiveButton
         '
         Me.ActiveButton.Name = "ActiveButton"
+        Me.ActiveButton.Location = New System.Drawing.Point(160, 10)
         Me.Controls.Add(Me.ActiveButton)
         '
         'LoadCat_ChkBx
         '
         Me.LoadCat_ChkBx.Name = "LoadCat_ChkBx"
+        Me.LoadCat_ChkBx.Location = New System.Drawing.Point(160, 40)
         Me.Controls.Add(Me.LoadCat_ChkBx)
         '
         'LoadCat_LinkRadbtn
         '
         Me.LoadCat_LinkRadbtn.Name = "LoadCat_LinkRadbtn"
+        Me.LoadCat_LinkRadbtn.Location = New System.Drawing.Point(160, 70)
         Me.Controls.Add(Me.LoadCat_LinkRadbtn)
         '
         'LoadCat_WebRadBtn
         '
         Me.LoadCat_WebRadBtn.Name = "LoadCat_WebRadBtn"
+        Me.LoadCat_WebRadBtn.Location = New System.Drawing.Point(160, 100)
         Me.Controls.Add(Me.LoadCat_WebRadBtn)
         '
         'NavTool_FileLoadCatDD_DropDownButton
@@ -397,21 +421,25 @@ Partial Class PasswordForm
         'BackButton
         '
         Me.BackButton.Name = "BackButton"
+        Me.BackButton.Location = New System.Drawing.Point(160, 130)
         Me.Controls.Add(Me.BackButton)
         '
         'Btn_SM
         '
         Me.Btn_SM.Name = "Btn_SM"
+        Me.Btn_SM.Location = New System.Drawing.Point(160, 160)
         Me.Controls.Add(Me.Btn_SM)
         '
         'Btn_LRG
         '
         Me.Btn_LRG.Name = "Btn_LRG"
+        Me.Btn_LRG.Location = New System.Drawing.Point(160, 190)
         Me.Controls.Add(Me.Btn_LRG)
         '
         'Btn_XL
         '
         Me.Btn_XL.Name = "Btn_XL"
+        Me.Btn_XL.Location = New System.Drawing.Point(160, 220)
         Me.Controls.Add(Me.Btn_XL)
         '
         'FileMenuItem
@@ -422,6 +450,7 @@ Partial Class PasswordForm
         'tvVariables
         '
         Me.tvVariables.Name = "tvVariables"
+        Me.tvVariables.Location = New System.Drawing.Point(160, 250)
         Me.Controls.Add(Me.tvVariables)
         '
         'TabOneItem
@@ -442,41 +471,49 @@ Partial Class PasswordForm
         'RecentButton_AllProcs
         '
         Me.RecentButton_AllProcs.Name = "RecentButton_AllProcs"
+        Me.RecentButton_AllProcs.Location = New System.Drawing.Point(160, 280)
         Me.Controls.Add(Me.RecentButton_AllProcs)
         '
         'RecentButton_1
         '
         Me.RecentButton_1.Name = "RecentButton_1"
+        Me.RecentButton_1.Location = New System.Drawing.Point(160, 310)
         Me.Controls.Add(Me.RecentButton_1)
         '
         'RecentButton_2
         '
         Me.RecentButton_2.Name = "RecentButton_2"
+        Me.RecentButton_2.Location = New System.Drawing.Point(160, 340)
         Me.Controls.Add(Me.RecentButton_2)
         '
         'RecentButton_3
         '
         Me.RecentButton_3.Name = "RecentButton_3"
+        Me.RecentButton_3.Location = New System.Drawing.Point(160, 370)
         Me.Controls.Add(Me.RecentButton_3)
         '
         'RecentButton_4
         '
         Me.RecentButton_4.Name = "RecentButton_4"
+        Me.RecentButton_4.Location = New System.Drawing.Point(160, 400)
         Me.Controls.Add(Me.RecentButton_4)
         '
         'ButtonSlot01
         '
         Me.ButtonSlot01.Name = "ButtonSlot01"
+        Me.ButtonSlot01.Location = New System.Drawing.Point(160, 430)
         Me.Controls.Add(Me.ButtonSlot01)
         '
         'ExportButton
         '
         Me.ExportButton.Name = "ExportButton"
+        Me.ExportButton.Location = New System.Drawing.Point(160, 460)
         Me.Controls.Add(Me.ExportButton)
         '
         'ContentPanel
         '
         Me.ContentPanel.Name = "ContentPanel"
+        Me.ContentPanel.Location = New System.Drawing.Point(160, 490)
         Me.Controls.Add(Me.ContentPanel)
         '
         'ExpandItem
@@ -487,6 +524,7 @@ Partial Class PasswordForm
         'NavigationPanel
         '
         Me.NavigationPanel.Name = "NavigationPanel"
+        Me.NavigationPanel.Location = New System.Drawing.Point(160, 520)
         Me.Controls.Add(Me.NavigationPanel)
         '
         'CollapseItem
@@ -497,6 +535,7 @@ Partial Class PasswordForm
         'PrintButton
         '
         Me.PrintButton.Name = "PrintButton"
+        Me.PrintButton.Location = New System.Drawing.Point(160, 550)
         Me.Controls.Add(Me.PrintButton)
         '
         'ViewMenuItem
@@ -507,11 +546,13 @@ Partial Class PasswordForm
         'TreeViewNC1
         '
         Me.TreeViewNC1.Name = "TreeViewNC1"
+        Me.TreeViewNC1.Location = New System.Drawing.Point(160, 580)
         Me.Controls.Add(Me.TreeViewNC1)
         '
         'ListBoxNC1
         '
         Me.ListBoxNC1.Name = "ListBoxNC1"
+        Me.ListBoxNC1.Location = New System.Drawing.Point(310, 10)
         Me.Controls.Add(Me.ListBoxNC1)
         '
         'TickTimer
@@ -524,30 +565,36 @@ Partial Class PasswordForm
         'TreeScrollButtonCats
         '
         Me.TreeScrollButtonCats.Name = "TreeScrollButtonCats"
+        Me.TreeScrollButtonCats.Location = New System.Drawing.Point(310, 40)
         Me.Controls.Add(Me.TreeScrollButtonCats)
         '
         'ProcLV
         '
         Me.ProcLV.Name = "ProcLV"
+        Me.ProcLV.Location = New System.Drawing.Point(310, 70)
         Me.Controls.Add(Me.ProcLV)
         '
         'cboInterval
         '
         Me.cboInterval.Name = "cboInterval"
+        Me.cboInterval.Location = New System.Drawing.Point(310, 100)
         Me.Controls.Add(Me.cboInterval)
         '
         'SearchCombo
         '
         Me.SearchCombo.Name = "SearchCombo"
+        Me.SearchCombo.Location = New System.Drawing.Point(310, 130)
         Me.Controls.Add(Me.SearchCombo)
         '
         'tvwPASS
         '
         Me.tvwPASS.Name = "tvwPASS"
+        Me.tvwPASS.Location = New System.Drawing.Point(310, 160)
         Me.Controls.Add(Me.tvwPASS)
         '
         'PasswordForm
         '
+        Me.ClientSize = New System.Drawing.Size(470, 620)
         Me.Name = "PasswordForm"
         Me.ResumeLayout(False)
     End Sub

@@ -273,51 +273,61 @@ Partial Public NotInheritable Class ValuesFrm
         'SpinBoxNC98
         '
         Me.SpinBoxNC98.Name = "SpinBoxNC98"
+        Me.SpinBoxNC98.Location = New System.Drawing.Point(10, 10)
         Me.Controls.Add(Me.SpinBoxNC98)
         '
         'SpinBoxNC95
         '
         Me.SpinBoxNC95.Name = "SpinBoxNC95"
+        Me.SpinBoxNC95.Location = New System.Drawing.Point(10, 40)
         Me.Controls.Add(Me.SpinBoxNC95)
         '
         'SpinBoxNC92
         '
         Me.SpinBoxNC92.Name = "SpinBoxNC92"
+        Me.SpinBoxNC92.Location = New System.Drawing.Point(10, 70)
         Me.Controls.Add(Me.SpinBoxNC92)
         '
         'SpinBoxNC94
         '
         Me.SpinBoxNC94.Name = "SpinBoxNC94"
+        Me.SpinBoxNC94.Location = New System.Drawing.Point(10, 100)
         Me.Controls.Add(Me.SpinBoxNC94)
         '
         'SpinBoxNC97
         '
         Me.SpinBoxNC97.Name = "SpinBoxNC97"
+        Me.SpinBoxNC97.Location = New System.Drawing.Point(10, 130)
         Me.Controls.Add(Me.SpinBoxNC97)
         '
         'SpinBoxNC96
         '
         Me.SpinBoxNC96.Name = "SpinBoxNC96"
+        Me.SpinBoxNC96.Location = New System.Drawing.Point(10, 160)
         Me.Controls.Add(Me.SpinBoxNC96)
         '
         'SpinBoxNC93
         '
         Me.SpinBoxNC93.Name = "SpinBoxNC93"
+        Me.SpinBoxNC93.Location = New System.Drawing.Point(10, 190)
         Me.Controls.Add(Me.SpinBoxNC93)
         '
         'SpinBoxNC0
         '
         Me.SpinBoxNC0.Name = "SpinBoxNC0"
+        Me.SpinBoxNC0.Location = New System.Drawing.Point(10, 220)
         Me.Controls.Add(Me.SpinBoxNC0)
         '
         'Radio_MultiColors
         '
         Me.Radio_MultiColors.Name = "Radio_MultiColors"
+        Me.Radio_MultiColors.Location = New System.Drawing.Point(10, 250)
         Me.Controls.Add(Me.Radio_MultiColors)
         '
         'Radio_SingleColor
         '
         Me.Radio_SingleColor.Name = "Radio_SingleColor"
+        Me.Radio_SingleColor.Location = New System.Drawing.Point(10, 280)
         Me.Controls.Add(Me.Radio_SingleColor)
         '
         '
@@ -326,490 +336,588 @@ Partial Public NotInheritable Class ValuesFrm
         'InnerPanel4
         '
         Me.InnerPanel4.Name = "InnerPanel4"
+        Me.InnerPanel4.Location = New System.Drawing.Point(10, 310)
         Me.Controls.Add(Me.InnerPanel4)
         '
         'InnerPanel3
         '
         Me.InnerPanel3.Name = "InnerPanel3"
+        Me.InnerPanel3.Location = New System.Drawing.Point(10, 340)
         Me.Controls.Add(Me.InnerPanel3)
         '
         'ExpandButton
         '
         Me.ExpandButton.Name = "ExpandButton"
+        Me.ExpandButton.Location = New System.Drawing.Point(10, 370)
         Me.Controls.Add(Me.ExpandButton)
         '
         'MainSplitContainer
         '
         Me.MainSplitContainer.Name = "MainSplitContainer"
+        Me.MainSplitContainer.Location = New System.Drawing.Point(10, 400)
         Me.Controls.Add(Me.MainSplitContainer)
         '
         'SpinBox3
         '
         Me.SpinBox3.Name = "SpinBox3"
+        Me.SpinBox3.Location = New System.Drawing.Point(10, 430)
         Me.Controls.Add(Me.SpinBox3)
         '
         'SpinBox2
         '
         Me.SpinBox2.Name = "SpinBox2"
+        Me.SpinBox2.Location = New System.Drawing.Point(10, 460)
         Me.Controls.Add(Me.SpinBox2)
         '
         'SpinBox5
         '
         Me.SpinBox5.Name = "SpinBox5"
+        Me.SpinBox5.Location = New System.Drawing.Point(10, 490)
         Me.Controls.Add(Me.SpinBox5)
         '
         'SpinBox6
         '
         Me.SpinBox6.Name = "SpinBox6"
+        Me.SpinBox6.Location = New System.Drawing.Point(10, 520)
         Me.Controls.Add(Me.SpinBox6)
         '
         'SpinBox182
         '
         Me.SpinBox182.Name = "SpinBox182"
+        Me.SpinBox182.Location = New System.Drawing.Point(10, 550)
         Me.Controls.Add(Me.SpinBox182)
         '
         'SpinBox16
         '
         Me.SpinBox16.Name = "SpinBox16"
+        Me.SpinBox16.Location = New System.Drawing.Point(10, 580)
         Me.Controls.Add(Me.SpinBox16)
         '
         'SpinBox13
         '
         Me.SpinBox13.Name = "SpinBox13"
+        Me.SpinBox13.Location = New System.Drawing.Point(160, 10)
         Me.Controls.Add(Me.SpinBox13)
         '
         'SpinBox11
         '
         Me.SpinBox11.Name = "SpinBox11"
+        Me.SpinBox11.Location = New System.Drawing.Point(160, 40)
         Me.Controls.Add(Me.SpinBox11)
         '
         'SpinBox10
         '
         Me.SpinBox10.Name = "SpinBox10"
+        Me.SpinBox10.Location = New System.Drawing.Point(160, 70)
         Me.Controls.Add(Me.SpinBox10)
         '
         'SpinBox8
         '
         Me.SpinBox8.Name = "SpinBox8"
+        Me.SpinBox8.Location = New System.Drawing.Point(160, 100)
         Me.Controls.Add(Me.SpinBox8)
         '
         'SpinBox4
         '
         Me.SpinBox4.Name = "SpinBox4"
+        Me.SpinBox4.Location = New System.Drawing.Point(160, 130)
         Me.Controls.Add(Me.SpinBox4)
         '
         'SpinBox192
         '
         Me.SpinBox192.Name = "SpinBox192"
+        Me.SpinBox192.Location = New System.Drawing.Point(160, 160)
         Me.Controls.Add(Me.SpinBox192)
         '
         'SpinBox152
         '
         Me.SpinBox152.Name = "SpinBox152"
+        Me.SpinBox152.Location = New System.Drawing.Point(160, 190)
         Me.Controls.Add(Me.SpinBox152)
         '
         'SpinBox20
         '
         Me.SpinBox20.Name = "SpinBox20"
+        Me.SpinBox20.Location = New System.Drawing.Point(160, 220)
         Me.Controls.Add(Me.SpinBox20)
         '
         'SpinBox17
         '
         Me.SpinBox17.Name = "SpinBox17"
+        Me.SpinBox17.Location = New System.Drawing.Point(160, 250)
         Me.Controls.Add(Me.SpinBox17)
         '
         'SpinBox1
         '
         Me.SpinBox1.Name = "SpinBox1"
+        Me.SpinBox1.Location = New System.Drawing.Point(160, 280)
         Me.Controls.Add(Me.SpinBox1)
         '
         'SpinBox9
         '
         Me.SpinBox9.Name = "SpinBox9"
+        Me.SpinBox9.Location = New System.Drawing.Point(160, 310)
         Me.Controls.Add(Me.SpinBox9)
         '
         'SpinBox142
         '
         Me.SpinBox142.Name = "SpinBox142"
+        Me.SpinBox142.Location = New System.Drawing.Point(160, 340)
         Me.Controls.Add(Me.SpinBox142)
         '
         'SpinBox122
         '
         Me.SpinBox122.Name = "SpinBox122"
+        Me.SpinBox122.Location = New System.Drawing.Point(160, 370)
         Me.Controls.Add(Me.SpinBox122)
         '
         'SpinBox7
         '
         Me.SpinBox7.Name = "SpinBox7"
+        Me.SpinBox7.Location = New System.Drawing.Point(160, 400)
         Me.Controls.Add(Me.SpinBox7)
         '
         'SpinBox402
         '
         Me.SpinBox402.Name = "SpinBox402"
+        Me.SpinBox402.Location = New System.Drawing.Point(160, 430)
         Me.Controls.Add(Me.SpinBox402)
         '
         'SpinBox382
         '
         Me.SpinBox382.Name = "SpinBox382"
+        Me.SpinBox382.Location = New System.Drawing.Point(160, 460)
         Me.Controls.Add(Me.SpinBox382)
         '
         'SpinBox362
         '
         Me.SpinBox362.Name = "SpinBox362"
+        Me.SpinBox362.Location = New System.Drawing.Point(160, 490)
         Me.Controls.Add(Me.SpinBox362)
         '
         'SpinBox342
         '
         Me.SpinBox342.Name = "SpinBox342"
+        Me.SpinBox342.Location = New System.Drawing.Point(160, 520)
         Me.Controls.Add(Me.SpinBox342)
         '
         'SpinBox332
         '
         Me.SpinBox332.Name = "SpinBox332"
+        Me.SpinBox332.Location = New System.Drawing.Point(160, 550)
         Me.Controls.Add(Me.SpinBox332)
         '
         'SpinBox302
         '
         Me.SpinBox302.Name = "SpinBox302"
+        Me.SpinBox302.Location = New System.Drawing.Point(160, 580)
         Me.Controls.Add(Me.SpinBox302)
         '
         'SpinBox28
         '
         Me.SpinBox28.Name = "SpinBox28"
+        Me.SpinBox28.Location = New System.Drawing.Point(310, 10)
         Me.Controls.Add(Me.SpinBox28)
         '
         'SpinBox26
         '
         Me.SpinBox26.Name = "SpinBox26"
+        Me.SpinBox26.Location = New System.Drawing.Point(310, 40)
         Me.Controls.Add(Me.SpinBox26)
         '
         'SpinBox23
         '
         Me.SpinBox23.Name = "SpinBox23"
+        Me.SpinBox23.Location = New System.Drawing.Point(310, 70)
         Me.Controls.Add(Me.SpinBox23)
         '
         'SpinBox22
         '
         Me.SpinBox22.Name = "SpinBox22"
+        Me.SpinBox22.Location = New System.Drawing.Point(310, 100)
         Me.Controls.Add(Me.SpinBox22)
         '
         'SpinBox252
         '
         Me.SpinBox252.Name = "SpinBox252"
+        Me.SpinBox252.Location = New System.Drawing.Point(310, 130)
         Me.Controls.Add(Me.SpinBox252)
         '
         'SpinBox37
         '
         Me.SpinBox37.Name = "SpinBox37"
+        Me.SpinBox37.Location = New System.Drawing.Point(310, 160)
         Me.Controls.Add(Me.SpinBox37)
         '
         'SpinBox392
         '
         Me.SpinBox392.Name = "SpinBox392"
+        Me.SpinBox392.Location = New System.Drawing.Point(310, 190)
         Me.Controls.Add(Me.SpinBox392)
         '
         'SpinBox352
         '
         Me.SpinBox352.Name = "SpinBox352"
+        Me.SpinBox352.Location = New System.Drawing.Point(310, 220)
         Me.Controls.Add(Me.SpinBox352)
         '
         'SpinBox32
         '
         Me.SpinBox32.Name = "SpinBox32"
+        Me.SpinBox32.Location = New System.Drawing.Point(310, 250)
         Me.Controls.Add(Me.SpinBox32)
         '
         'SpinBox31
         '
         Me.SpinBox31.Name = "SpinBox31"
+        Me.SpinBox31.Location = New System.Drawing.Point(310, 280)
         Me.Controls.Add(Me.SpinBox31)
         '
         'SpinBox292
         '
         Me.SpinBox292.Name = "SpinBox292"
+        Me.SpinBox292.Location = New System.Drawing.Point(310, 310)
         Me.Controls.Add(Me.SpinBox292)
         '
         'SpinBox272
         '
         Me.SpinBox272.Name = "SpinBox272"
+        Me.SpinBox272.Location = New System.Drawing.Point(310, 340)
         Me.Controls.Add(Me.SpinBox272)
         '
         'SpinBox242
         '
         Me.SpinBox242.Name = "SpinBox242"
+        Me.SpinBox242.Location = New System.Drawing.Point(310, 370)
         Me.Controls.Add(Me.SpinBox242)
         '
         'SpinBox212
         '
         Me.SpinBox212.Name = "SpinBox212"
+        Me.SpinBox212.Location = New System.Drawing.Point(310, 400)
         Me.Controls.Add(Me.SpinBox212)
         '
         'SpinBox202
         '
         Me.SpinBox202.Name = "SpinBox202"
+        Me.SpinBox202.Location = New System.Drawing.Point(310, 430)
         Me.Controls.Add(Me.SpinBox202)
         '
         'SpinBox19
         '
         Me.SpinBox19.Name = "SpinBox19"
+        Me.SpinBox19.Location = New System.Drawing.Point(310, 460)
         Me.Controls.Add(Me.SpinBox19)
         '
         'SpinBox18
         '
         Me.SpinBox18.Name = "SpinBox18"
+        Me.SpinBox18.Location = New System.Drawing.Point(310, 490)
         Me.Controls.Add(Me.SpinBox18)
         '
         'SpinBox162
         '
         Me.SpinBox162.Name = "SpinBox162"
+        Me.SpinBox162.Location = New System.Drawing.Point(310, 520)
         Me.Controls.Add(Me.SpinBox162)
         '
         'SpinBox14
         '
         Me.SpinBox14.Name = "SpinBox14"
+        Me.SpinBox14.Location = New System.Drawing.Point(310, 550)
         Me.Controls.Add(Me.SpinBox14)
         '
         'SpinBox112
         '
         Me.SpinBox112.Name = "SpinBox112"
+        Me.SpinBox112.Location = New System.Drawing.Point(310, 580)
         Me.Controls.Add(Me.SpinBox112)
         '
         'SpinBox09
         '
         Me.SpinBox09.Name = "SpinBox09"
+        Me.SpinBox09.Location = New System.Drawing.Point(460, 10)
         Me.Controls.Add(Me.SpinBox09)
         '
         'SpinBox07
         '
         Me.SpinBox07.Name = "SpinBox07"
+        Me.SpinBox07.Location = New System.Drawing.Point(460, 40)
         Me.Controls.Add(Me.SpinBox07)
         '
         'SpinBox04
         '
         Me.SpinBox04.Name = "SpinBox04"
+        Me.SpinBox04.Location = New System.Drawing.Point(460, 70)
         Me.Controls.Add(Me.SpinBox04)
         '
         'SpinBox03
         '
         Me.SpinBox03.Name = "SpinBox03"
+        Me.SpinBox03.Location = New System.Drawing.Point(460, 100)
         Me.Controls.Add(Me.SpinBox03)
         '
         'SpinBox06
         '
         Me.SpinBox06.Name = "SpinBox06"
+        Me.SpinBox06.Location = New System.Drawing.Point(460, 130)
         Me.Controls.Add(Me.SpinBox06)
         '
         'SpinBox15
         '
         Me.SpinBox15.Name = "SpinBox15"
+        Me.SpinBox15.Location = New System.Drawing.Point(460, 160)
         Me.Controls.Add(Me.SpinBox15)
         '
         'SpinBox21
         '
         Me.SpinBox21.Name = "SpinBox21"
+        Me.SpinBox21.Location = New System.Drawing.Point(460, 190)
         Me.Controls.Add(Me.SpinBox21)
         '
         'SpinBox172
         '
         Me.SpinBox172.Name = "SpinBox172"
+        Me.SpinBox172.Location = New System.Drawing.Point(460, 220)
         Me.Controls.Add(Me.SpinBox172)
         '
         'SpinBox132
         '
         Me.SpinBox132.Name = "SpinBox132"
+        Me.SpinBox132.Location = New System.Drawing.Point(460, 250)
         Me.Controls.Add(Me.SpinBox132)
         '
         'SpinBox12
         '
         Me.SpinBox12.Name = "SpinBox12"
+        Me.SpinBox12.Location = New System.Drawing.Point(460, 280)
         Me.Controls.Add(Me.SpinBox12)
         '
         'SpinBox102
         '
         Me.SpinBox102.Name = "SpinBox102"
+        Me.SpinBox102.Location = New System.Drawing.Point(460, 310)
         Me.Controls.Add(Me.SpinBox102)
         '
         'SpinBox08
         '
         Me.SpinBox08.Name = "SpinBox08"
+        Me.SpinBox08.Location = New System.Drawing.Point(460, 340)
         Me.Controls.Add(Me.SpinBox08)
         '
         'SpinBox05
         '
         Me.SpinBox05.Name = "SpinBox05"
+        Me.SpinBox05.Location = New System.Drawing.Point(460, 370)
         Me.Controls.Add(Me.SpinBox05)
         '
         'SpinBox02
         '
         Me.SpinBox02.Name = "SpinBox02"
+        Me.SpinBox02.Location = New System.Drawing.Point(460, 400)
         Me.Controls.Add(Me.SpinBox02)
         '
         'SpinBox40
         '
         Me.SpinBox40.Name = "SpinBox40"
+        Me.SpinBox40.Location = New System.Drawing.Point(460, 430)
         Me.Controls.Add(Me.SpinBox40)
         '
         'SpinBox38
         '
         Me.SpinBox38.Name = "SpinBox38"
+        Me.SpinBox38.Location = New System.Drawing.Point(460, 460)
         Me.Controls.Add(Me.SpinBox38)
         '
         'SpinBox36
         '
         Me.SpinBox36.Name = "SpinBox36"
+        Me.SpinBox36.Location = New System.Drawing.Point(460, 490)
         Me.Controls.Add(Me.SpinBox36)
         '
         'SpinBox34
         '
         Me.SpinBox34.Name = "SpinBox34"
+        Me.SpinBox34.Location = New System.Drawing.Point(460, 520)
         Me.Controls.Add(Me.SpinBox34)
         '
         'SpinBox322
         '
         Me.SpinBox322.Name = "SpinBox322"
+        Me.SpinBox322.Location = New System.Drawing.Point(460, 550)
         Me.Controls.Add(Me.SpinBox322)
         '
         'SpinBox30
         '
         Me.SpinBox30.Name = "SpinBox30"
+        Me.SpinBox30.Location = New System.Drawing.Point(460, 580)
         Me.Controls.Add(Me.SpinBox30)
         '
         'SpinBox282
         '
         Me.SpinBox282.Name = "SpinBox282"
+        Me.SpinBox282.Location = New System.Drawing.Point(610, 10)
         Me.Controls.Add(Me.SpinBox282)
         '
         'SpinBox27
         '
         Me.SpinBox27.Name = "SpinBox27"
+        Me.SpinBox27.Location = New System.Drawing.Point(610, 40)
         Me.Controls.Add(Me.SpinBox27)
         '
         'SpinBox24
         '
         Me.SpinBox24.Name = "SpinBox24"
+        Me.SpinBox24.Location = New System.Drawing.Point(610, 70)
         Me.Controls.Add(Me.SpinBox24)
         '
         'SpinBox232
         '
         Me.SpinBox232.Name = "SpinBox232"
+        Me.SpinBox232.Location = New System.Drawing.Point(610, 100)
         Me.Controls.Add(Me.SpinBox232)
         '
         'SpinBox25
         '
         Me.SpinBox25.Name = "SpinBox25"
+        Me.SpinBox25.Location = New System.Drawing.Point(610, 130)
         Me.Controls.Add(Me.SpinBox25)
         '
         'SpinBox372
         '
         Me.SpinBox372.Name = "SpinBox372"
+        Me.SpinBox372.Location = New System.Drawing.Point(610, 160)
         Me.Controls.Add(Me.SpinBox372)
         '
         'SpinBox39
         '
         Me.SpinBox39.Name = "SpinBox39"
+        Me.SpinBox39.Location = New System.Drawing.Point(610, 190)
         Me.Controls.Add(Me.SpinBox39)
         '
         'SpinBox35
         '
         Me.SpinBox35.Name = "SpinBox35"
+        Me.SpinBox35.Location = New System.Drawing.Point(610, 220)
         Me.Controls.Add(Me.SpinBox35)
         '
         'SpinBox312
         '
         Me.SpinBox312.Name = "SpinBox312"
+        Me.SpinBox312.Location = New System.Drawing.Point(610, 250)
         Me.Controls.Add(Me.SpinBox312)
         '
         'SpinBox41
         '
         Me.SpinBox41.Name = "SpinBox41"
+        Me.SpinBox41.Location = New System.Drawing.Point(610, 280)
         Me.Controls.Add(Me.SpinBox41)
         '
         'SpinBox33
         '
         Me.SpinBox33.Name = "SpinBox33"
+        Me.SpinBox33.Location = New System.Drawing.Point(610, 310)
         Me.Controls.Add(Me.SpinBox33)
         '
         'SpinBox29
         '
         Me.SpinBox29.Name = "SpinBox29"
+        Me.SpinBox29.Location = New System.Drawing.Point(610, 340)
         Me.Controls.Add(Me.SpinBox29)
         '
         'SpinBox262
         '
         Me.SpinBox262.Name = "SpinBox262"
+        Me.SpinBox262.Location = New System.Drawing.Point(610, 370)
         Me.Controls.Add(Me.SpinBox262)
         '
         'SpinBox222
         '
         Me.SpinBox222.Name = "SpinBox222"
+        Me.SpinBox222.Location = New System.Drawing.Point(610, 400)
         Me.Controls.Add(Me.SpinBox222)
         '
         'SpinBox52
         '
         Me.SpinBox52.Name = "SpinBox52"
+        Me.SpinBox52.Location = New System.Drawing.Point(610, 430)
         Me.Controls.Add(Me.SpinBox52)
         '
         'SpinBox51
         '
         Me.SpinBox51.Name = "SpinBox51"
+        Me.SpinBox51.Location = New System.Drawing.Point(610, 460)
         Me.Controls.Add(Me.SpinBox51)
         '
         'SpinBox50
         '
         Me.SpinBox50.Name = "SpinBox50"
+        Me.SpinBox50.Location = New System.Drawing.Point(610, 490)
         Me.Controls.Add(Me.SpinBox50)
         '
         'SpinBox49
         '
         Me.SpinBox49.Name = "SpinBox49"
+        Me.SpinBox49.Location = New System.Drawing.Point(610, 520)
         Me.Controls.Add(Me.SpinBox49)
         '
         'SpinBox48
         '
         Me.SpinBox48.Name = "SpinBox48"
+        Me.SpinBox48.Location = New System.Drawing.Point(610, 550)
         Me.Controls.Add(Me.SpinBox48)
         '
         'SpinBox47
         '
         Me.SpinBox47.Name = "SpinBox47"
+        Me.SpinBox47.Location = New System.Drawing.Point(610, 580)
         Me.Controls.Add(Me.SpinBox47)
         '
         'SpinBox46
         '
         Me.SpinBox46.Name = "SpinBox46"
+        Me.SpinBox46.Location = New System.Drawing.Point(760, 10)
         Me.Controls.Add(Me.SpinBox46)
         '
         'SpinBox45
         '
         Me.SpinBox45.Name = "SpinBox45"
+        Me.SpinBox45.Location = New System.Drawing.Point(760, 40)
         Me.Controls.Add(Me.SpinBox45)
         '
         'SpinBox43
         '
         Me.SpinBox43.Name = "SpinBox43"
+        Me.SpinBox43.Location = New System.Drawing.Point(760, 70)
         Me.Controls.Add(Me.SpinBox43)
         '
         'SpinBox42
         '
         Me.SpinBox42.Name = "SpinBox42"
+        Me.SpinBox42.Location = New System.Drawing.Point(760, 100)
         Me.Controls.Add(Me.SpinBox42)
         '
         'SpinBox44
         '
         Me.SpinBox44.Name = "SpinBox44"
+        Me.SpinBox44.Location = New System.Drawing.Point(760, 130)
         Me.Controls.Add(Me.SpinBox44)
         '
         'SpinBox54
         '
         Me.SpinBox54.Name = "SpinBox54"
+        Me.SpinBox54.Location = New System.Drawing.Point(760, 160)
         Me.Controls.Add(Me.SpinBox54)
         '
         'SpinBox53
         '
         Me.SpinBox53.Name = "SpinBox53"
+        Me.SpinBox53.Location = New System.Drawing.Point(760, 190)
         Me.Controls.Add(Me.SpinBox53)
         '
         'ValuesFrm
         '
+        Me.ClientSize = New System.Drawing.Size(920, 620)
         Me.Name = "ValuesFrm"
         Me.ResumeLayout(False)
     End Sub

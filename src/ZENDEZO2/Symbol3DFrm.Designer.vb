@@ -136,167 +136,203 @@ Partial NotInheritable Class Symbol3DFrm
         'PanelBorderColor
         '
         Me.PanelBorderColor.Name = "PanelBorderColor"
+        Me.PanelBorderColor.Location = New System.Drawing.Point(10, 10)
         Me.Controls.Add(Me.PanelBorderColor)
         '
         'PanelBorderWidth
         '
         Me.PanelBorderWidth.Name = "PanelBorderWidth"
+        Me.PanelBorderWidth.Location = New System.Drawing.Point(10, 40)
         Me.Controls.Add(Me.PanelBorderWidth)
         '
         '
         'Label4
         '
         Me.Label4.Name = "Label4"
+        Me.Label4.Location = New System.Drawing.Point(10, 70)
         Me.Controls.Add(Me.Label4)
         '
         'Label8
         '
         Me.Label8.Name = "Label8"
+        Me.Label8.Location = New System.Drawing.Point(10, 100)
         Me.Controls.Add(Me.Label8)
         '
         'Label6
         '
         Me.Label6.Name = "Label6"
+        Me.Label6.Location = New System.Drawing.Point(10, 130)
         Me.Controls.Add(Me.Label6)
         '
         'Label2
         '
         Me.Label2.Name = "Label2"
+        Me.Label2.Location = New System.Drawing.Point(10, 160)
         Me.Controls.Add(Me.Label2)
         '
         'PanelBlueBorder3
         '
         Me.PanelBlueBorder3.Name = "PanelBlueBorder3"
+        Me.PanelBlueBorder3.Location = New System.Drawing.Point(10, 190)
         Me.Controls.Add(Me.PanelBlueBorder3)
         '
+        Me.Panel4.Location = New System.Drawing.Point(10, 220)
         Me.Controls.Add(Me.Panel4)
         '
         '
+        Me.Label4.Location = New System.Drawing.Point(10, 250)
         Me.Controls.Add(Me.Label4)
         '
         '
+        Me.Label5.Location = New System.Drawing.Point(10, 280)
         Me.Controls.Add(Me.Label5)
         '
         '
+        Me.Label8.Location = New System.Drawing.Point(10, 310)
         Me.Controls.Add(Me.Label8)
         '
         '
+        Me.Label6.Location = New System.Drawing.Point(10, 340)
         Me.Controls.Add(Me.Label6)
         '
         '
+        Me.Label2.Location = New System.Drawing.Point(10, 370)
         Me.Controls.Add(Me.Label2)
         '
         '
+        Me.Label12.Location = New System.Drawing.Point(10, 400)
         Me.Controls.Add(Me.Label12)
         '
         'Button1
         '
         Me.Button1.Name = "Button1"
+        Me.Button1.Location = New System.Drawing.Point(10, 430)
         Me.Controls.Add(Me.Button1)
         '
         'Button3
         '
         Me.Button3.Name = "Button3"
+        Me.Button3.Location = New System.Drawing.Point(10, 460)
         Me.Controls.Add(Me.Button3)
         '
         'Button2
         '
         Me.Button2.Name = "Button2"
+        Me.Button2.Location = New System.Drawing.Point(10, 490)
         Me.Controls.Add(Me.Button2)
         '
         'Button4
         '
         Me.Button4.Name = "Button4"
+        Me.Button4.Location = New System.Drawing.Point(10, 520)
         Me.Controls.Add(Me.Button4)
         '
         'SplitButton2
         '
         Me.SplitButton2.Name = "SplitButton2"
+        Me.SplitButton2.Location = New System.Drawing.Point(10, 550)
         Me.Controls.Add(Me.SplitButton2)
         '
         'DropDownButton1
         '
         Me.DropDownButton1.Name = "DropDownButton1"
+        Me.DropDownButton1.Location = New System.Drawing.Point(10, 580)
         Me.Controls.Add(Me.DropDownButton1)
         '
         'SplitButton1
         '
         Me.SplitButton1.Name = "SplitButton1"
+        Me.SplitButton1.Location = New System.Drawing.Point(160, 10)
         Me.Controls.Add(Me.SplitButton1)
         '
         'DropDownButton2
         '
         Me.DropDownButton2.Name = "DropDownButton2"
+        Me.DropDownButton2.Location = New System.Drawing.Point(160, 40)
         Me.Controls.Add(Me.DropDownButton2)
         '
         'SpinBox1
         '
         Me.SpinBox1.Name = "SpinBox1"
+        Me.SpinBox1.Location = New System.Drawing.Point(160, 70)
         Me.Controls.Add(Me.SpinBox1)
         '
         'SpinBox2
         '
         Me.SpinBox2.Name = "SpinBox2"
+        Me.SpinBox2.Location = New System.Drawing.Point(160, 100)
         Me.Controls.Add(Me.SpinBox2)
         '
         'SpinBox4
         '
         Me.SpinBox4.Name = "SpinBox4"
+        Me.SpinBox4.Location = New System.Drawing.Point(160, 130)
         Me.Controls.Add(Me.SpinBox4)
         '
         'SpinBox3
         '
         Me.SpinBox3.Name = "SpinBox3"
+        Me.SpinBox3.Location = New System.Drawing.Point(160, 160)
         Me.Controls.Add(Me.SpinBox3)
         '
         'CheckBox6
         '
         Me.CheckBox6.Name = "CheckBox6"
+        Me.CheckBox6.Location = New System.Drawing.Point(160, 190)
         Me.Controls.Add(Me.CheckBox6)
         '
         'CheckBox4
         '
         Me.CheckBox4.Name = "CheckBox4"
+        Me.CheckBox4.Location = New System.Drawing.Point(160, 220)
         Me.Controls.Add(Me.CheckBox4)
         '
         'CheckBox3
         '
         Me.CheckBox3.Name = "CheckBox3"
+        Me.CheckBox3.Location = New System.Drawing.Point(160, 250)
         Me.Controls.Add(Me.CheckBox3)
         '
         'CheckBox5
         '
         Me.CheckBox5.Name = "CheckBox5"
+        Me.CheckBox5.Location = New System.Drawing.Point(160, 280)
         Me.Controls.Add(Me.CheckBox5)
         '
         'CheckBox2
         '
         Me.CheckBox2.Name = "CheckBox2"
+        Me.CheckBox2.Location = New System.Drawing.Point(160, 310)
         Me.Controls.Add(Me.CheckBox2)
         '
         'CheckBox1
         '
         Me.CheckBox1.Name = "CheckBox1"
+        Me.CheckBox1.Location = New System.Drawing.Point(160, 340)
         Me.Controls.Add(Me.CheckBox1)
         '
         'CheckBox7
         '
         Me.CheckBox7.Name = "CheckBox7"
+        Me.CheckBox7.Location = New System.Drawing.Point(160, 370)
         Me.Controls.Add(Me.CheckBox7)
         '
         'RadioButton1
         '
         Me.RadioButton1.Name = "RadioButton1"
+        Me.RadioButton1.Location = New System.Drawing.Point(160, 400)
         Me.Controls.Add(Me.RadioButton1)
         '
         'RadioButton3
         '
         Me.RadioButton3.Name = "RadioButton3"
+        Me.RadioButton3.Location = New System.Drawing.Point(160, 430)
         Me.Controls.Add(Me.RadioButton3)
         '
         'RadioButton2
         '
         Me.RadioButton2.Name = "RadioButton2"
+        Me.RadioButton2.Location = New System.Drawing.Point(160, 460)
         Me.Controls.Add(Me.RadioButton2)
         '
         'ToolTip1
@@ -304,75 +340,90 @@ Partial NotInheritable Class Symbol3DFrm
         'PictureBox1
         '
         Me.PictureBox1.Name = "PictureBox1"
+        Me.PictureBox1.Location = New System.Drawing.Point(160, 490)
         Me.Controls.Add(Me.PictureBox1)
         '
         'Panel9
         '
         Me.Panel9.Name = "Panel9"
+        Me.Panel9.Location = New System.Drawing.Point(160, 520)
         Me.Controls.Add(Me.Panel9)
         '
         'Panel7
         '
         Me.Panel7.Name = "Panel7"
+        Me.Panel7.Location = New System.Drawing.Point(160, 550)
         Me.Controls.Add(Me.Panel7)
         '
         'Panel8
         '
         Me.Panel8.Name = "Panel8"
+        Me.Panel8.Location = New System.Drawing.Point(160, 580)
         Me.Controls.Add(Me.Panel8)
         '
         'Panel10
         '
         Me.Panel10.Name = "Panel10"
+        Me.Panel10.Location = New System.Drawing.Point(310, 10)
         Me.Controls.Add(Me.Panel10)
         '
         'Panel11
         '
         Me.Panel11.Name = "Panel11"
+        Me.Panel11.Location = New System.Drawing.Point(310, 40)
         Me.Controls.Add(Me.Panel11)
         '
         'PanelHeadingUnderlineTop1
         '
         Me.PanelHeadingUnderlineTop1.Name = "PanelHeadingUnderlineTop1"
+        Me.PanelHeadingUnderlineTop1.Location = New System.Drawing.Point(310, 70)
         Me.Controls.Add(Me.PanelHeadingUnderlineTop1)
         '
         'PanelHeadingUnderlineTop2
         '
         Me.PanelHeadingUnderlineTop2.Name = "PanelHeadingUnderlineTop2"
+        Me.PanelHeadingUnderlineTop2.Location = New System.Drawing.Point(310, 100)
         Me.Controls.Add(Me.PanelHeadingUnderlineTop2)
         '
         'Panel4
         '
         Me.Panel4.Name = "Panel4"
+        Me.Panel4.Location = New System.Drawing.Point(310, 130)
         Me.Controls.Add(Me.Panel4)
         '
         'PictureBox2
         '
         Me.PictureBox2.Name = "PictureBox2"
+        Me.PictureBox2.Location = New System.Drawing.Point(310, 160)
         Me.Controls.Add(Me.PictureBox2)
         '
         'Label5
         '
         Me.Label5.Name = "Label5"
+        Me.Label5.Location = New System.Drawing.Point(310, 190)
         Me.Controls.Add(Me.Label5)
         '
         'Panel6
         '
         Me.Panel6.Name = "Panel6"
+        Me.Panel6.Location = New System.Drawing.Point(310, 220)
         Me.Controls.Add(Me.Panel6)
         '
         'Panel5
         '
         Me.Panel5.Name = "Panel5"
+        Me.Panel5.Location = New System.Drawing.Point(310, 250)
         Me.Controls.Add(Me.Panel5)
         '
         'Label12
         '
         Me.Label12.Name = "Label12"
+        Me.Label12.Location = New System.Drawing.Point(310, 280)
         Me.Controls.Add(Me.Label12)
         '
         'Symbol3DFrm
         '
+        Me.ClientSize = New System.Drawing.Size(470, 620)
         Me.Name = "Symbol3DFrm"
         Me.ResumeLayout(False)
     End Sub
