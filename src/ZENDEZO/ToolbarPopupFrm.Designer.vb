@@ -864,7 +864,7 @@ Partial Class ToolbarPopupFrm
     Friend WithEvents FormBackdrop As PanelFormBack
     Friend WithEvents LeftBorderPanel As PanelBlueBorder
     Friend WithEvents ErrorLabel As LabelNC
-    Friend WithEvents CancelButton As ButtonNC
+    Friend Shadows WithEvents CancelButton As ButtonNC
     Friend WithEvents VersionLabel As LabelNC
     Friend WithEvents BorderPanel As PanelBlueBorder
     Friend WithEvents CopyrightLabel As LabelNC

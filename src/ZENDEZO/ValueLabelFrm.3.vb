@@ -17,7 +17,7 @@ Partial Public NotInheritable Class ValueLabelFrm
       SaveButton.Top -= 1
       CancelButton().Top -= 1
       ResetButton.Top -= 1
-      HelpButton().Top -= 1
+      HelpButton.Top -= 1
     End If
     ' Matches the grid's look to the active form's preview spread.
     DataSpread.Skin = AppHost.Forms.GetActiveForm().get_PreviewSpread().Skin

@@ -937,5 +937,6 @@ Partial Public NotInheritable Class ValueLabelFrm
     Friend WithEvents FifthPanel As RenlevoControls.PanelNC
     Friend WithEvents FourthLabel As RenlevoControls.LabelNC
     Friend WithEvents ContentPanel As RenlevoControls.PanelNC
+    Friend Shadows WithEvents HelpButton As RenlevoControls.ButtonNC
 End Class
 End Namespace

@@ -1061,7 +1061,7 @@ Partial Class VarSelFrm
     End Sub
 
 
-    Friend WithEvents ContextMenuStrip As System.Windows.Forms.MenuStrip
+    Friend Shadows WithEvents ContextMenuStrip As System.Windows.Forms.MenuStrip
     Friend WithEvents ViewMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents CloseButton As RenlevoControls.ButtonNC
     Friend WithEvents DropDownMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -1079,7 +1079,7 @@ Partial Class VarSelFrm
     Friend WithEvents SecondButton As RenlevoControls.ButtonNC
     Friend WithEvents FileMenuStrip As System.Windows.Forms.MenuStrip
     Friend WithEvents EditMenuStrip As System.Windows.Forms.MenuStrip
-    Friend WithEvents MainMenuStrip As System.Windows.Forms.MenuStrip
+    Friend Shadows WithEvents MainMenuStrip As System.Windows.Forms.MenuStrip
     Friend WithEvents ToolbarMenuStrip As System.Windows.Forms.MenuStrip
     Friend WithEvents ExportSeparator As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents SaveSeparator As System.Windows.Forms.ToolStripSeparator
