@@ -125,5 +125,6 @@ Partial Public NotInheritable Class SpreadUnStackDataFrm
     Friend WithEvents PathLabel As RenlevoControls.LabelNC
     Friend WithEvents ContentPanel As RenlevoControls.PanelNC
     Friend WithEvents CloseButton2 As RenlevoControls.ButtonNC
+    Friend Shadows WithEvents CancelButton As RenlevoControls.ButtonNC
 End Class
 End Namespace

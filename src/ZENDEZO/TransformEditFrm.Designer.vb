@@ -911,5 +911,6 @@ Partial Class TransformEditFrm
     Friend WithEvents FormulaMenu As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents Separator1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents Separator2 As System.Windows.Forms.ToolStripSeparator
+    Friend Shadows WithEvents CancelButton As RenlevoControls.ButtonNC
 End Class
 End Namespace

@@ -937,6 +937,7 @@ Partial Public NotInheritable Class ValueLabelFrm
     Friend WithEvents FifthPanel As RenlevoControls.PanelNC
     Friend WithEvents FourthLabel As RenlevoControls.LabelNC
     Friend WithEvents ContentPanel As RenlevoControls.PanelNC
+    Friend Shadows WithEvents CancelButton As RenlevoControls.ButtonNC
     Friend Shadows WithEvents HelpButton As RenlevoControls.ButtonNC
 End Class
 End Namespace
