@@ -566,8 +566,6 @@ Partial Friend NotInheritable Class ExportForm
         '
         Me.TextBetween.Name = "TextBetween"
         Me.Controls.Add(Me.TextBetween)
-        '
-        '
         Me.ResumeLayout(False)
 
     End Sub

@@ -942,8 +942,6 @@ Partial Friend NotInheritable Class ImportForm
         Me.ToolbarPanel.ResumeLayout(False)
         Me.ToolbarPanel.PerformLayout()
         Me.ContentPanel2.ResumeLayout(False)
-        '
-        '
         Me.ResumeLayout(False)
 
     End Sub

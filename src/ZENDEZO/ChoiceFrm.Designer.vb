@@ -191,5 +191,11 @@ Partial Class ChoiceFrm
     Friend WithEvents Btn_OK As RenlevoControls.ButtonNC
     Friend WithEvents Label_Question As RenlevoControls.LabelNC
     Friend WithEvents Label_Note As RenlevoControls.LabelNC
+
+    Friend ReadOnly Property FirstChoiceButton() As RenlevoControls.RadioButtonNC
+        Get
+            Return RB_Choice1
+        End Get
+    End Property
 End Class
 End Namespace

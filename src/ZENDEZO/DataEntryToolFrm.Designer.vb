@@ -594,8 +594,6 @@ Partial Class DataEntryToolFrm
         '
         Me.CheckBox_DisplayDataType.Name = "CheckBox_DisplayDataType"
         Me.Controls.Add(Me.CheckBox_DisplayDataType)
-        '
-        '
         Me.ResumeLayout(False)
 
     End Sub

@@ -808,8 +808,6 @@ Partial Class DataTypeFormatFrm
         Me.panelNc1.PerformLayout()
         Me.panelTitle.ResumeLayout(False)
         Me.panelTitle.PerformLayout()
-        '
-        '
         Me.ResumeLayout(False)
 
     End Sub

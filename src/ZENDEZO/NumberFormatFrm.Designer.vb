@@ -1707,8 +1707,6 @@ Namespace ZENDEZO
         '
         Me._labelDataDate.Name = "_labelDataDate"
         Me.Controls.Add(Me._labelDataDate)
-        '
-        '
             Me.ResumeLayout(False)
 
         End Sub

@@ -788,5 +788,9 @@ Partial Public NotInheritable Class OptionsFrm
         Me.Name = "OptionsFrm"
         Me.ResumeLayout(False)
     End Sub
+
+    Friend Function GetTabControl() As RenlevoControls.TabControlNC
+        Return TabControlNC1
+    End Function
 End Class
 End Namespace

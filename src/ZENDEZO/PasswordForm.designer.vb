@@ -112,6 +112,8 @@ Partial Class PasswordForm
     'NOTE: The following procedure is required by the Windows Form Designer
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.PanelContextMenu = New System.Windows.Forms.ContextMenuStrip()
+        Me.StatusStrip1 = New System.Windows.Forms.StatusStrip()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip()
         Me.Menu_Help_PASSHomeHelp = New System.Windows.Forms.ToolStripMenuItem()
@@ -596,7 +598,20 @@ Partial Class PasswordForm
         '
         Me.ClientSize = New System.Drawing.Size(470, 620)
         Me.Name = "PasswordForm"
+        '
+        'PanelContextMenu
+        '
+        Me.PanelContextMenu.Name = "PanelContextMenu"
+        '
+        'StatusStrip1
+        '
+        Me.StatusStrip1.Name = "StatusStrip1"
+        Me.Controls.Add(Me.StatusStrip1)
         Me.ResumeLayout(False)
     End Sub
+
+    Friend Function GetAboutMenuItem() As System.Windows.Forms.ToolStripMenuItem
+        Return AboutMenuItem
+    End Function
 End Class
 End Namespace

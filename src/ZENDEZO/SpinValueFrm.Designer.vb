@@ -871,5 +871,12 @@ Partial NotInheritable Class SpinValueFrm
     Friend WithEvents PanelNC17 As RenlevoControls.PanelNC
     Friend WithEvents RichTextBox_Notes As System.Windows.Forms.RichTextBox
     Friend WithEvents Spin_RowsInSmooth As RenlevoControls.SpinBoxNC
+
+    Friend Function GetSpinTransparency() As RenlevoControls.SpinBoxNC
+        Return Spin_Transparency
+    End Function
+    Friend Function GetTransparencyLabel() As System.Windows.Forms.Label
+        Return Label15
+    End Function
 End Class
 End Namespace

@@ -1051,8 +1051,6 @@ Partial Public NotInheritable Class SpreadFillDataFrm
         Me.SidePanel.ResumeLayout(False)
         Me.SidePanel.PerformLayout()
         Me.ContentPanel.ResumeLayout(False)
-        '
-        '
         Me.ResumeLayout(False)
 
     End Sub

@@ -1099,8 +1099,6 @@ Partial Class SpreadPageSetupFrm
         Me.BackPanel.ResumeLayout(False)
         Me.BorderPanel.ResumeLayout(False)
         Me.ToolbarPanel.ResumeLayout(False)
-        '
-        '
         Me.ResumeLayout(False)
 
     End Sub

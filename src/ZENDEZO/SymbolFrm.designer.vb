@@ -795,8 +795,6 @@ Partial Public NotInheritable Class SymbolFrm
         Me.PanelBlueBorder3.ResumeLayout(False)
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.Panel1.ResumeLayout(False)
-        '
-        '
         Me.ResumeLayout(False)
 
     End Sub

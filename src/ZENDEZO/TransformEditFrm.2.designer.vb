@@ -3,7 +3,6 @@ Partial NotInheritable Class TransformEditFrm
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents _mainPanel As RenlevoControls.PanelNC
-    Friend WithEvents _cancelButton As RenlevoControls.ButtonNC
     Friend WithEvents _okButton As RenlevoControls.ButtonNC
     Friend WithEvents _blueBorderPanel As RenlevoControls.PanelBlueBorder
     Friend WithEvents _secondaryPanel As RenlevoControls.PanelNC

@@ -865,8 +865,6 @@ Partial Public NotInheritable Class ValueLabelFrm
         '
         Me.btnFileBrowse.Name = "btnFileBrowse"
         Me.Controls.Add(Me.btnFileBrowse)
-        '
-        '
         Me.ResumeLayout(False)
 
     End Sub

@@ -160,6 +160,9 @@ Partial Public NotInheritable Class ValuesFrm
     'NOTE: The following procedure is required by the Windows Form Designer
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.headingUnderline1 = New RenlevoControls.HeadingUnderline()
+        Me.tabControlNC1 = New RenlevoControls.TabControlNC()
+        Me.headingUnderline3 = New RenlevoControls.HeadingUnderline()
         Me.SpinBoxNC98 = New RenlevoControls.SpinBoxNC()
         Me.SpinBoxNC95 = New RenlevoControls.SpinBoxNC()
         Me.SpinBoxNC92 = New RenlevoControls.SpinBoxNC()
@@ -919,7 +922,29 @@ Partial Public NotInheritable Class ValuesFrm
         '
         Me.ClientSize = New System.Drawing.Size(920, 620)
         Me.Name = "ValuesFrm"
+        '
+        'headingUnderline1
+        '
+        Me.headingUnderline1.Name = "headingUnderline1"
+        Me.Controls.Add(Me.headingUnderline1)
+        '
+        'tabControlNC1
+        '
+        Me.tabControlNC1.Name = "tabControlNC1"
+        Me.Controls.Add(Me.tabControlNC1)
+        '
+        'headingUnderline3
+        '
+        Me.headingUnderline3.Name = "headingUnderline3"
+        Me.Controls.Add(Me.headingUnderline3)
         Me.ResumeLayout(False)
     End Sub
+
+    Friend Function GetMainHeadingUnderline() As RenlevoControls.HeadingUnderline
+        Return headingUnderline1
+    End Function
+    Friend Function GetSubHeadingUnderline() As RenlevoControls.HeadingUnderline
+        Return headingUnderline3
+    End Function
 End Class
 End Namespace
