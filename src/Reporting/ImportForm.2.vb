@@ -946,5 +946,7 @@ Partial Friend NotInheritable Class ImportForm
 
     End Sub
 
+
+    Friend WithEvents ContentPanel2 As PanelNC
 End Class
 End Namespace

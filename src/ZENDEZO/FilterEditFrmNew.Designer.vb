@@ -7,6 +7,7 @@ Partial NotInheritable Class FilterEditFrmNew
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
+        Me.Button16 = New RenlevoControls.ButtonNC()
         FormBack = New RenlevoControls.PanelFormBack()
         MainSplitContainer = New System.Windows.Forms.SplitContainer()
         BorderPanel = New RenlevoControls.PanelBlueBorder()
@@ -1476,6 +1477,11 @@ Partial NotInheritable Class FilterEditFrmNew
         Me.MainMenu.ResumeLayout(False)
         Me.MainMenu.PerformLayout()
         Me.ContentPanel.ResumeLayout(False)
+        '
+        'Button16
+        '
+        Me.Button16.Name = "Button16"
+        Me.Controls.Add(Me.Button16)
         Me.ResumeLayout(False)
 
     End Sub
@@ -1591,5 +1597,7 @@ Partial NotInheritable Class FilterEditFrmNew
     Friend Shadows WithEvents CancelButton As System.Windows.Forms.Button
     Friend WithEvents HelpToolTip As RenlevoControls.ToolTipNC
 
+
+    Friend WithEvents Button16 As RenlevoControls.ButtonNC
 End Class
 End Namespace

@@ -10,6 +10,12 @@ Namespace ZENDEZO
         'Do not modify it using the code editor.
         <System.Diagnostics.DebuggerStepThrough()> _
         Private Sub InitializeComponent()
+        Me._panelDataNoneNum = New RenlevoControls.PanelNC()
+        Me._labelDataNum = New RenlevoControls.LabelNC()
+        Me._labelNoneNum = New RenlevoControls.LabelNC()
+        Me._panelDataNoneDate = New RenlevoControls.PanelNC()
+        Me._labelNoneDate = New RenlevoControls.LabelNC()
+        Me._labelDataDate = New RenlevoControls.LabelNC()
             Me._components = New System.ComponentModel.Container
             Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(NumberFormatFrm))
             Me.ErrorLabel = New RenlevoControls.LabelNC
@@ -1671,6 +1677,36 @@ Namespace ZENDEZO
             Me.InputPanel.PerformLayout()
             Me.ResultsFooterPanel.ResumeLayout(False)
             Me.ResultsFooterPanel.PerformLayout()
+        '
+        '_panelDataNoneNum
+        '
+        Me._panelDataNoneNum.Name = "_panelDataNoneNum"
+        Me.Controls.Add(Me._panelDataNoneNum)
+        '
+        '_labelDataNum
+        '
+        Me._labelDataNum.Name = "_labelDataNum"
+        Me.Controls.Add(Me._labelDataNum)
+        '
+        '_labelNoneNum
+        '
+        Me._labelNoneNum.Name = "_labelNoneNum"
+        Me.Controls.Add(Me._labelNoneNum)
+        '
+        '_panelDataNoneDate
+        '
+        Me._panelDataNoneDate.Name = "_panelDataNoneDate"
+        Me.Controls.Add(Me._panelDataNoneDate)
+        '
+        '_labelNoneDate
+        '
+        Me._labelNoneDate.Name = "_labelNoneDate"
+        Me.Controls.Add(Me._labelNoneDate)
+        '
+        '_labelDataDate
+        '
+        Me._labelDataDate.Name = "_labelDataDate"
+        Me.Controls.Add(Me._labelDataDate)
             Me.ResumeLayout(False)
 
         End Sub

@@ -7,6 +7,8 @@ Partial Class OddsRatioFrm
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me._mainTabs = New RenlevoControls.TabControlNC()
+        Me.TextBoxNC49 = New RenlevoControls.TextBoxNC()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(OddsRatioFrm))
         Me.PanelFormBack01 = New RenlevoControls.PanelFormBack()
         Me.ChartPanel = New RenlevoControls.PanelNC()
@@ -917,6 +919,16 @@ Partial Class OddsRatioFrm
         Me.HeadingUnderlinePanel.PerformLayout()
         Me.PanelNC02.ResumeLayout(False)
         Me.ContentPanel.ResumeLayout(False)
+        '
+        '_mainTabs
+        '
+        Me._mainTabs.Name = "_mainTabs"
+        Me.Controls.Add(Me._mainTabs)
+        '
+        'TextBoxNC49
+        '
+        Me.TextBoxNC49.Name = "TextBoxNC49"
+        Me.Controls.Add(Me.TextBoxNC49)
         Me.ResumeLayout(False)
 
     End Sub
@@ -995,5 +1007,7 @@ Partial Class OddsRatioFrm
     Friend WithEvents CloseButton As RenlevoControls.ButtonOrange
     Friend WithEvents InfoToolTip As RenlevoControls.ToolTipNC
 
+
+    Friend WithEvents TextBoxNC49 As RenlevoControls.TextBoxNC
 End Class
 End Namespace

@@ -105,7 +105,7 @@ Partial Public NotInheritable Class SymbolFrm
         Me.DropDownButton1.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.DropDownButton1.Image = Global.Reporting.ImageResources.Quick_Symbols
         Me.DropDownButton1.Location = New System.Drawing.Point(105, 7)
-        Me.DropDownButton1.Name = "dropDownButton1"
+        Me.DropDownButton1.Name = "DropDownButton1"
         Me.DropDownButton1.popupHelper = Nothing
         Me.DropDownButton1.Size = New System.Drawing.Size(56, 36)
         Me.DropDownButton1.TabIndex = 1
@@ -168,7 +168,7 @@ Partial Public NotInheritable Class SymbolFrm
         Me.PanelHeadingUnderlineTop2.Dock = System.Windows.Forms.DockStyle.Top
         Me.PanelHeadingUnderlineTop2.LabelText = "Configuration Settings"
         Me.PanelHeadingUnderlineTop2.Location = New System.Drawing.Point(10, 514)
-        Me.PanelHeadingUnderlineTop2.Name = "panelHeadingUnderlineTop2"
+        Me.PanelHeadingUnderlineTop2.Name = "PanelHeadingUnderlineTop2"
         Me.PanelHeadingUnderlineTop2.Padding = New System.Windows.Forms.Padding(0, 0, 0, 40)
         Me.PanelHeadingUnderlineTop2.Size = New System.Drawing.Size(462, 154)
         Me.PanelHeadingUnderlineTop2.TabIndex = 3
@@ -241,7 +241,7 @@ Partial Public NotInheritable Class SymbolFrm
         Me.SplitButton1.LabelTextString = "Latin Alphabet"
         Me.SplitButton1.Location = New System.Drawing.Point(104, 10)
         Me.SplitButton1.Margin = New System.Windows.Forms.Padding(3, 3, 3, 0)
-        Me.SplitButton1.Name = "splitButton1"
+        Me.SplitButton1.Name = "SplitButton1"
         Me.SplitButton1.popupHelper = Nothing
         Me.SplitButton1.SeparatorColor = System.Drawing.Color.FromArgb(CType(CType(227, Byte), Integer), CType(CType(236, Byte), Integer), CType(CType(251, Byte), Integer))
         Me.SplitButton1.Size = New System.Drawing.Size(56, 36)
@@ -798,5 +798,43 @@ Partial Public NotInheritable Class SymbolFrm
         Me.ResumeLayout(False)
 
     End Sub
+
+    Friend WithEvents Button1 As RenlevoControls.ButtonNC
+    Friend WithEvents Button3 As RenlevoControls.ButtonNC
+    Friend WithEvents Button2 As RenlevoControls.ButtonNC
+    Friend WithEvents Button4 As RenlevoControls.ButtonNC
+    Friend WithEvents SplitButton3 As RenlevoControls.SplitButton
+    Friend WithEvents SplitButton2 As RenlevoControls.SplitButton
+    Friend WithEvents SplitButton1 As RenlevoControls.SplitButton
+    Friend WithEvents DropDownButton1 As RenlevoControls.DropDownButton
+    Friend WithEvents SpinBox1 As RenlevoControls.SpinBoxNC
+    Friend WithEvents SpinBox2 As RenlevoControls.SpinBoxNC
+    Friend WithEvents SpinBox4 As RenlevoControls.SpinBoxNC
+    Friend WithEvents SpinBox3 As RenlevoControls.SpinBoxNC
+    Friend WithEvents CheckBox6 As RenlevoControls.CheckBoxNC
+    Friend WithEvents CheckBox4 As RenlevoControls.CheckBoxNC
+    Friend WithEvents CheckBox3 As RenlevoControls.CheckBoxNC
+    Friend WithEvents CheckBox5 As RenlevoControls.CheckBoxNC
+    Friend WithEvents CheckBox2 As RenlevoControls.CheckBoxNC
+    Friend WithEvents CheckBox1 As RenlevoControls.CheckBoxNC
+    Friend WithEvents CheckBox7 As RenlevoControls.CheckBoxNC
+    Friend WithEvents RadioButton1 As RenlevoControls.RadioButtonNC
+    Friend WithEvents RadioButton3 As RenlevoControls.RadioButtonNC
+    Friend WithEvents RadioButton2 As RenlevoControls.RadioButtonNC
+    Friend WithEvents ToolTip1 As RenlevoControls.ToolTipNC
+    Friend WithEvents PictureBox1 As RenlevoControls.PictureBoxNC
+    Friend WithEvents Panel9 As RenlevoControls.PanelNC
+    Friend WithEvents Panel10 As RenlevoControls.PanelNC
+    Friend WithEvents Panel7 As RenlevoControls.PanelNC
+    Friend WithEvents Panel8 As RenlevoControls.PanelNC
+    Friend WithEvents Panel11 As RenlevoControls.PanelNC
+    Friend WithEvents PanelHeadingUnderlineTop1 As RenlevoControls.PanelHeadingUnderlineTop
+    Friend WithEvents PanelHeadingUnderlineTop2 As RenlevoControls.PanelHeadingUnderlineTop
+    Friend WithEvents PictureBox2 As RenlevoControls.PictureBoxNC
+    Friend WithEvents Panel6 As RenlevoControls.PanelNC
+    Friend WithEvents Panel5 As RenlevoControls.PanelNC
+    Friend WithEvents Panel3 As RenlevoControls.PanelNC
+    Friend WithEvents Label9 As RenlevoControls.LabelNC
+    Friend WithEvents Label10 As RenlevoControls.LabelNC
 End Class
 End Namespace

@@ -845,9 +845,59 @@ Partial Class ToolbarPopupFrm
         Me.HeadingUnderlineAccent.PerformLayout()
         Me.HeaderPanel.ResumeLayout(False)
         Me.LeftBorderPanel.ResumeLayout(False)
+        '
+        '
+        Me.Controls.Add(Me.SecondLabel)
+        '
+        '
+        Me.Controls.Add(Me.FirstHeadingLine)
         Me.ResumeLayout(False)
 
     End Sub
 
+
+    Friend WithEvents ToolTipHint As RenlevoControls.ToolTipNC
+    Friend WithEvents SizeCombo As ComboBoxNC
+    Friend WithEvents ThemeCombo As ComboBoxNC
+    Friend WithEvents OptionCheck As CheckBoxNC
+    Friend WithEvents HeaderPanel As PanelNC
+    Friend WithEvents FormBackdrop As PanelFormBack
+    Friend WithEvents LeftBorderPanel As PanelBlueBorder
+    Friend WithEvents ErrorLabel As LabelNC
+    Friend Shadows WithEvents CancelButton As ButtonNC
+    Friend WithEvents VersionLabel As LabelNC
+    Friend WithEvents BorderPanel As PanelBlueBorder
+    Friend WithEvents CopyrightLabel As LabelNC
+    Friend WithEvents ResetButton As ButtonNC
+    Friend WithEvents TopBorderPanel As PanelBlueBorder
+    Friend WithEvents RightBorderPanel As PanelBlueBorder
+    Friend WithEvents BottomBorderPanel As PanelBlueBorder
+    Friend WithEvents PrintCheck As CheckBoxNC
+    Friend WithEvents ShowPagesCheck As CheckBoxNC
+    Friend WithEvents ApplyButton As ButtonNC
+    Friend WithEvents IconPanel As PanelNC
+    Friend WithEvents HeadingUnderlineTop As PanelHeadingUnderlineTop
+    Friend WithEvents HelpCheck As CheckBoxNC
+    Friend WithEvents HeadingUnderlineLeft As PanelHeadingUnderlineTop
+    Friend WithEvents OpenButton As ButtonNC
+    Friend WithEvents ExportButton As ButtonNC
+    Friend WithEvents BrowseButton As ButtonNC
+    Friend WithEvents MainContentPanel As PanelNC
+    Friend WithEvents HeadingUnderlineShadow As PanelHeadingUnderlineTop
+    Friend WithEvents ConfirmButton As ButtonNC
+    Friend WithEvents HeadingUnderlineGlow As PanelHeadingUnderlineTop
+    Friend WithEvents HeadingRule As HeadingLine
+    Friend WithEvents TitleLabel As LabelNC
+    Friend WithEvents SubtitleLabel As LabelNC
+    Friend WithEvents FooterPanel As PanelNC
+    Friend WithEvents HeadingUnderlineRight As PanelHeadingUnderlineTop
+    Friend WithEvents AllPagesCheck As CheckBoxNC
+    Friend WithEvents HeadingUnderlineBottom As PanelHeadingUnderlineTop
+    Friend WithEvents DateLabel As LabelNC
+    Friend WithEvents BodyPanel As PanelNC
+    Friend WithEvents HeadingUnderlineMiddle As PanelHeadingUnderlineTop
+    Friend WithEvents HeadingUnderlineAccent As PanelHeadingUnderlineTop
+    Friend WithEvents StatusLabel As LabelNC
+    Friend WithEvents SaveButton As ButtonNC
 End Class
 End Namespace

@@ -7,6 +7,23 @@ Partial Class TransformEditFrm
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.Panel1 = New RenlevoControls.PanelNC()
+        Me.Btn_Video = New RenlevoControls.ButtonOrange()
+        Me.ContextMenuStrip_Formula = New System.Windows.Forms.ContextMenuStrip()
+        Me.CheckBox_Missing = New RenlevoControls.CheckBoxNC()
+        Me.cTextBox_Value = New System.Windows.Forms.RichTextBox()
+        Me.Label_ParameterNameTag = New RenlevoControls.LabelNC()
+        Me.Label_ParameterName = New RenlevoControls.LabelNC()
+        Me.ListBox_Variables = New RenlevoControls.ListBoxNC()
+        Me.ComboBox_VariableType = New RenlevoControls.ComboBoxNC()
+        Me.Button_AddVariable = New RenlevoControls.ButtonNC()
+        Me.Button_InsertVariable = New RenlevoControls.ButtonNC()
+        Me.Button_FillTransform = New RenlevoControls.ButtonNC()
+        Me.Button_ClearTransform = New RenlevoControls.ButtonNC()
+        Me.Button_InsertName = New RenlevoControls.ButtonNC()
+        Me.Button_AddNaN = New RenlevoControls.ButtonNC()
+        Me.Button_CancelRestore = New RenlevoControls.ButtonNC()
+        Me.Button_AddInf = New RenlevoControls.ButtonNC()
         Me._components = New System.ComponentModel.Container()
         Me.HighlightButton = New RenlevoControls.ButtonOrange()
         Me.MoveUpButton = New RenlevoControls.ButtonNC()
@@ -729,9 +746,171 @@ Partial Class TransformEditFrm
         Me.BottomPanel.ResumeLayout(False)
         Me.ButtonPanel.ResumeLayout(False)
         Me.FormulaMenu.ResumeLayout(False)
+        '
+        'Panel1
+        '
+        Me.Panel1.Name = "Panel1"
+        Me.Controls.Add(Me.Panel1)
+        '
+        'Btn_Video
+        '
+        Me.Btn_Video.Name = "Btn_Video"
+        Me.Controls.Add(Me.Btn_Video)
+        '
+        'ContextMenuStrip_Formula
+        '
+        Me.ContextMenuStrip_Formula.Name = "ContextMenuStrip_Formula"
+        '
+        '
+        Me.Controls.Add(Me.FormBackPanel)
+        '
+        '
+        Me.Controls.Add(Me.ResetButton)
+        '
+        '
+        Me.Controls.Add(Me.TitleLabel)
+        '
+        'CheckBox_Missing
+        '
+        Me.CheckBox_Missing.Name = "CheckBox_Missing"
+        Me.Controls.Add(Me.CheckBox_Missing)
+        '
+        'cTextBox_Value
+        '
+        Me.cTextBox_Value.Name = "cTextBox_Value"
+        Me.Controls.Add(Me.cTextBox_Value)
+        '
+        'Label_ParameterNameTag
+        '
+        Me.Label_ParameterNameTag.Name = "Label_ParameterNameTag"
+        Me.Controls.Add(Me.Label_ParameterNameTag)
+        '
+        'Label_ParameterName
+        '
+        Me.Label_ParameterName.Name = "Label_ParameterName"
+        Me.Controls.Add(Me.Label_ParameterName)
+        '
+        'ListBox_Variables
+        '
+        Me.ListBox_Variables.Name = "ListBox_Variables"
+        Me.Controls.Add(Me.ListBox_Variables)
+        '
+        'ComboBox_VariableType
+        '
+        Me.ComboBox_VariableType.Name = "ComboBox_VariableType"
+        Me.Controls.Add(Me.ComboBox_VariableType)
+        '
+        'Button_AddVariable
+        '
+        Me.Button_AddVariable.Name = "Button_AddVariable"
+        Me.Controls.Add(Me.Button_AddVariable)
+        '
+        'Button_InsertVariable
+        '
+        Me.Button_InsertVariable.Name = "Button_InsertVariable"
+        Me.Controls.Add(Me.Button_InsertVariable)
+        '
+        'Button_FillTransform
+        '
+        Me.Button_FillTransform.Name = "Button_FillTransform"
+        Me.Controls.Add(Me.Button_FillTransform)
+        '
+        'Button_ClearTransform
+        '
+        Me.Button_ClearTransform.Name = "Button_ClearTransform"
+        Me.Controls.Add(Me.Button_ClearTransform)
+        '
+        'Button_InsertName
+        '
+        Me.Button_InsertName.Name = "Button_InsertName"
+        Me.Controls.Add(Me.Button_InsertName)
+        '
+        'Button_AddNaN
+        '
+        Me.Button_AddNaN.Name = "Button_AddNaN"
+        Me.Controls.Add(Me.Button_AddNaN)
+        '
+        'Button_CancelRestore
+        '
+        Me.Button_CancelRestore.Name = "Button_CancelRestore"
+        Me.Controls.Add(Me.Button_CancelRestore)
+        '
+        'Button_AddInf
+        '
+        Me.Button_AddInf.Name = "Button_AddInf"
+        Me.Controls.Add(Me.Button_AddInf)
         Me.ResumeLayout(False)
 
     End Sub
 
+
+    Friend WithEvents CheckBox_Missing As RenlevoControls.CheckBoxNC
+    Friend WithEvents cTextBox_Value As System.Windows.Forms.RichTextBox
+    Friend WithEvents Label_ParameterNameTag As RenlevoControls.LabelNC
+    Friend WithEvents Label_ParameterName As RenlevoControls.LabelNC
+    Friend WithEvents ListBox_Variables As RenlevoControls.ListBoxNC
+    Friend WithEvents ComboBox_VariableType As RenlevoControls.ComboBoxNC
+    Friend WithEvents Button_AddVariable As RenlevoControls.ButtonNC
+    Friend WithEvents Button_InsertVariable As RenlevoControls.ButtonNC
+    Friend WithEvents Button_FillTransform As RenlevoControls.ButtonNC
+    Friend WithEvents Button_ClearTransform As RenlevoControls.ButtonNC
+    Friend WithEvents SourceList As RenlevoControls.ListBoxNC
+    Friend WithEvents Button_InsertName As RenlevoControls.ButtonNC
+    Friend WithEvents Button_AddNaN As RenlevoControls.ButtonNC
+    Friend WithEvents Button_CancelRestore As RenlevoControls.ButtonNC
+    Friend WithEvents Button_AddInf As RenlevoControls.ButtonNC
+    Friend WithEvents EnableCheckBox As RenlevoControls.CheckBoxNC
+    Friend WithEvents UndoMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DescriptionBox As System.Windows.Forms.RichTextBox
+    Friend WithEvents RedoMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CutMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CopyMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PasteMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SelectAllMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NameTextBox As RenlevoControls.TextBoxNC
+    Friend WithEvents VisibleCheckBox As RenlevoControls.CheckBoxNC
+    Friend WithEvents OptionsPanel As RenlevoControls.PanelNC
+    Friend WithEvents RightPanel As RenlevoControls.PanelNC
+    Friend WithEvents TargetList As RenlevoControls.ListBoxNC
+    Friend WithEvents LeftPanel As RenlevoControls.PanelNC
+    Friend WithEvents TransformComboBox As RenlevoControls.ComboBoxNC
+    Friend WithEvents HighlightButton As RenlevoControls.ButtonOrange
+    Friend WithEvents MoveUpButton As RenlevoControls.ButtonNC
+    Friend WithEvents ResetButton As RenlevoControls.ButtonNC
+    Friend WithEvents SaveButton As RenlevoControls.ButtonNC
+    Friend WithEvents ApplyButton As RenlevoControls.ButtonNC
+    Friend WithEvents AddButton As RenlevoControls.ButtonNC
+    Friend WithEvents CloseButton As RenlevoControls.ButtonNC
+    Friend WithEvents MoveDownButton As RenlevoControls.ButtonNC
+    Friend WithEvents RemoveButton As RenlevoControls.ButtonNC
+    Friend WithEvents ContentPanel As RenlevoControls.PanelNC
+    Friend WithEvents HeaderBorder As RenlevoControls.PanelBlueBorder
+    Friend WithEvents FooterPanel As RenlevoControls.PanelNC
+    Friend WithEvents FilterPanel As RenlevoControls.PanelNC
+    Friend WithEvents TargetLabel As RenlevoControls.LabelNC
+    Friend WithEvents CurvedPanel As RenlevoControls.PanelCurvedNC
+    Friend WithEvents StatusLabel As RenlevoControls.LabelNC
+    Friend WithEvents HintLabel As RenlevoControls.LabelNC
+    Friend WithEvents ListBorder As RenlevoControls.PanelBlueBorder
+    Friend WithEvents InnerPanel As RenlevoControls.PanelNC
+    Friend WithEvents CurvedSidePanel As RenlevoControls.PanelCurvedNC
+    Friend WithEvents TitleLabel As RenlevoControls.LabelNC
+    Friend WithEvents PreviewBorder As RenlevoControls.PanelBlueBorder
+    Friend WithEvents PreviewPanel As RenlevoControls.PanelNC
+    Friend WithEvents PreviewBox As System.Windows.Forms.RichTextBox
+    Friend WithEvents NameLabel As RenlevoControls.LabelNC
+    Friend WithEvents SourceLabel As RenlevoControls.LabelNC
+    Friend WithEvents FormBackPanel As RenlevoControls.PanelFormBack
+    Friend WithEvents MainSplitter As System.Windows.Forms.SplitContainer
+    Friend WithEvents SplitBorder As RenlevoControls.PanelBlueBorder
+    Friend WithEvents BottomPanel As RenlevoControls.PanelNC
+    Friend WithEvents NotesBox As System.Windows.Forms.RichTextBox
+    Friend WithEvents ButtonPanel As RenlevoControls.PanelNC
+    Friend WithEvents VideoButton As RenlevoControls.ButtonOrange
+    Friend WithEvents FormulaMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents Separator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Separator2 As System.Windows.Forms.ToolStripSeparator
+    Friend Shadows WithEvents CancelButton As RenlevoControls.ButtonNC
 End Class
 End Namespace

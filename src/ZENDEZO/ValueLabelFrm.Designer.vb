@@ -7,6 +7,8 @@ Partial Public NotInheritable Class ValueLabelFrm
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.listBoxVlListName = New RenlevoControls.ListBoxNC()
+        Me.btnFileBrowse = New RenlevoControls.ButtonNC()
         Me._components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ValueLabelFrm))
         Me.BackPanel = New RenlevoControls.PanelFormBack()
@@ -853,9 +855,87 @@ Partial Public NotInheritable Class ValueLabelFrm
         Me.FifthPanel.ResumeLayout(False)
         Me.FifthPanel.PerformLayout()
         Me.ContentPanel.ResumeLayout(False)
+        '
+        'listBoxVlListName
+        '
+        Me.listBoxVlListName.Name = "listBoxVlListName"
+        Me.Controls.Add(Me.listBoxVlListName)
+        '
+        'btnFileBrowse
+        '
+        Me.btnFileBrowse.Name = "btnFileBrowse"
+        Me.Controls.Add(Me.btnFileBrowse)
         Me.ResumeLayout(False)
 
     End Sub
 
+
+    Friend WithEvents MainTabControl As RenlevoControls.TabControlNC
+    Friend WithEvents HeaderPanel As RenlevoControls.PanelNC
+    Friend WithEvents FooterPanel As RenlevoControls.PanelNC
+    Friend WithEvents DataSpread As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents DataSheet As FarPoint.Win.Spread.SheetView
+    Friend WithEvents OrangeButton As RenlevoControls.ButtonOrange
+    Friend WithEvents CloseButton As RenlevoControls.ButtonNC
+    Friend WithEvents SecondButton As RenlevoControls.ButtonNC
+    Friend WithEvents SaveButton As RenlevoControls.ButtonNC
+    Friend WithEvents ResetButton As RenlevoControls.ButtonNC
+    Friend WithEvents FileMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EditMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ViewMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolsMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExportMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SecondSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SecondRadioButton As RenlevoControls.RadioButtonNC
+    Friend WithEvents FirstRadioButton As RenlevoControls.RadioButtonNC
+    Friend WithEvents TitleLabel As RenlevoControls.LabelNC
+    Friend WithEvents ThirdRadioButton As RenlevoControls.RadioButtonNC
+    Friend WithEvents OptionsMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ApplyButton As RenlevoControls.ButtonNC
+    Friend WithEvents FifthButton As RenlevoControls.ButtonNC
+    Friend WithEvents EntryBox As RenlevoControls.TextBoxNC
+    Friend WithEvents BottomUnderline As RenlevoControls.HeadingUnderline
+    Friend WithEvents SixthButton As RenlevoControls.ButtonNC
+    Friend WithEvents SixthPanel As RenlevoControls.PanelNC
+    Friend WithEvents FirstPanel As RenlevoControls.PanelNC
+    Friend WithEvents SecondPanel As RenlevoControls.PanelNC
+    Friend WithEvents ValuePanel As RenlevoControls.PanelNC
+    Friend WithEvents FirstButton As RenlevoControls.ButtonNC
+    Friend WithEvents MiddleUnderline As RenlevoControls.HeadingUnderline
+    Friend WithEvents SecondLabel As RenlevoControls.LabelNC
+    Friend WithEvents FirstLabel As RenlevoControls.LabelNC
+    Friend WithEvents SecondEntryBox As RenlevoControls.TextBoxNC
+    Friend WithEvents BackPanel As RenlevoControls.PanelFormBack
+    Friend WithEvents BlueBorderPanel As RenlevoControls.PanelBlueBorder
+    Friend WithEvents FourthPanel As RenlevoControls.PanelNC
+    Friend WithEvents FirstTabPage As System.Windows.Forms.TabPage
+    Friend WithEvents SecondInnerPanel As RenlevoControls.PanelNC
+    Friend WithEvents SecondBlueBorderPanel As RenlevoControls.PanelBlueBorder
+    Friend WithEvents FirstSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FirstInnerPanel As RenlevoControls.PanelNC
+    Friend WithEvents SecondTabPage As System.Windows.Forms.TabPage
+    Friend WithEvents ThirdPanel As RenlevoControls.PanelNC
+    Friend WithEvents ItemList As RenlevoControls.ListBoxNC
+    Friend WithEvents SecondListButton As RenlevoControls.ButtonNC
+    Friend WithEvents ThirdTabPage As System.Windows.Forms.TabPage
+    Friend WithEvents NinthLabel As RenlevoControls.LabelNC
+    Friend WithEvents TenthLabel As RenlevoControls.LabelNC
+    Friend WithEvents EighthLabel As RenlevoControls.LabelNC
+    Friend WithEvents SecondOptionButton As RenlevoControls.RadioButtonNC
+    Friend WithEvents ThirdLabel As RenlevoControls.LabelNC
+    Friend WithEvents FourthButton As RenlevoControls.ButtonNC
+    Friend WithEvents TopUnderline As RenlevoControls.HeadingUnderline
+    Friend WithEvents ThirdButton As RenlevoControls.ButtonNC
+    Friend WithEvents FirstOptionButton As RenlevoControls.RadioButtonNC
+    Friend WithEvents FifthLabel As RenlevoControls.LabelNC
+    Friend WithEvents SixthLabel As RenlevoControls.LabelNC
+    Friend WithEvents SeventhLabel As RenlevoControls.LabelNC
+    Friend WithEvents ValueLabel As RenlevoControls.LabelNC
+    Friend WithEvents FifthPanel As RenlevoControls.PanelNC
+    Friend WithEvents FourthLabel As RenlevoControls.LabelNC
+    Friend WithEvents ContentPanel As RenlevoControls.PanelNC
+    Friend Shadows WithEvents CancelButton As RenlevoControls.ButtonNC
+    Friend Shadows WithEvents HelpButton As RenlevoControls.ButtonNC
 End Class
 End Namespace
