@@ -20,7 +20,7 @@ Partial Public NotInheritable Class ValueLabelFrm
       HelpButton().Top -= 1
     End If
     ' Matches the grid's look to the active form's preview spread.
-    DataSpread().Skin = AppHost.Forms.GetActiveForm().get_PreviewSpread().Skin
+    DataSpread().Skin = AppHost.Forms.GetActiveForm().PreviewSpread.Skin
     ConfigureSpreadSheet()
   End Sub
 
@@ -132,7 +132,7 @@ Partial Public NotInheritable Class ValueLabelFrm
       If Not InfoString = _varInfo.ValueLabel Then
         _varInfo.ValueLabel = InfoString
         Dim AUV As New RangeUndoAction(AppEnums.SettingKey.Four, _valueLabelCount, _varInfo)
-        Dim b As Boolean = AppHost.Forms.GetActiveForm().get_PreviewSpread().UndoManager.PerformUndoAction(AUV)
+        Dim b As Boolean = AppHost.Forms.GetActiveForm().PreviewSpread.UndoManager.PerformUndoAction(AUV)
       End If
     ElseIf _listMode = 1 Then
       PutSSCellValueLabelList(_namedList)

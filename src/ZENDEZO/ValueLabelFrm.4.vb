@@ -318,13 +318,13 @@ Partial Public NotInheritable Class ValueLabelFrm
         Dim NValues As Integer
         Dim CellValues(0) As Object
         Dim NInGrid As Integer
-        NInGrid = AppHost.ActiveDataFactory.GetActiveForm().get_Sheet().NonEmptyRowCount
+        NInGrid = AppHost.ActiveDataFactory.GetActiveForm().Sheet.NonEmptyRowCount
         NRows = ProcDataHelpers.FindLastFilledRow(Column, NInGrid)
 
         ReDim CellValues(NRows)
         NValues = NRows
         For c = 1 To NRows
-            CellValues(c) = ProcDataHelpers.GetCellValue(AppHost.ActiveDataFactory.GetActiveForm().get_Sheet(), c, Column)
+            CellValues(c) = ProcDataHelpers.GetCellValue(AppHost.ActiveDataFactory.GetActiveForm().Sheet, c, Column)
             ' Strings are trimmed before sorting, so values that differ only by surrounding spaces
             ' are listed once.
             If VarType(CellValues(c)) = VariantType.String Then CellValues(c) = Trim(CStr(CellValues(c)))
