@@ -24,7 +24,7 @@ Partial Module FilterEvaluator
         ' current AND/OR setting.
         NewSearchMode.ConditionCombineType = SearchMode.ConditionCombineType
 
-        AppHost.ActiveDataFactory.GetActiveForm().FilterState.IsUpdatePending = True
+        AppHost.ActiveDataFactory.GetActiveForm()._groupByDefinition.IsUpdatePending = True
 
         If Remove = False Then
             'Get the variable information
@@ -148,7 +148,7 @@ Partial Module FilterEvaluator
 
         'Set NoUpdate to True so that changing filters will not trigger an immediate update
         '====================================================================================
-        AppHost.ActiveDataFactory.GetActiveForm().FilterState.NoUpdate = True
+        AppHost.ActiveDataFactory.GetActiveForm()._groupByDefinition.NoUpdate = True
 
         'Remove the basic filters
         '===================================================================================
@@ -252,7 +252,7 @@ Partial Module FilterEvaluator
             ' The filter grid is turned on only when an advanced filter was written.
             AppHost.ActiveDataFactory.GetActiveForm().SetFilterGrid(True)
         End If
-        AppHost.ActiveDataFactory.GetActiveForm().FilterState.NoUpdate = False
+        AppHost.ActiveDataFactory.GetActiveForm()._groupByDefinition.NoUpdate = False
 
     End Sub
 

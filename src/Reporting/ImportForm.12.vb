@@ -248,7 +248,7 @@ Partial Friend Class ImportForm
                                 ' CurVarValueLabelList is refilled for every labelled field, so
                                 ' the stored entry is taken from Clone() rather than the working
                                 ' structure.
-                                AppHost.ActiveDataFactory.GetActiveForm().VarAttributes.ValueLabelList(AppHost.ActiveDataFactory.GetActiveForm().VarAttributes.ValueLabelLists) = CurVarValueLabelList.Clone()
+                                AppHost.ActiveDataFactory.GetActiveForm()._exportOptions.ValueLabelList(AppHost.ActiveDataFactory.GetActiveForm().VarAttributes.ValueLabelLists) = CurVarValueLabelList.Clone()
                                 ' The new list is named after the current list count, for example
                                 ' "List4" when ValueLabelLists is 4.
                                 ss = "List" & AppHost.ActiveDataFactory.GetActiveForm().VarAttributes.ValueLabelLists

@@ -376,7 +376,7 @@ Partial Module ProcDataHelpers
                             If (AppHost.ActiveDataFactory.GetActiveForm().ColumnInfo.AutoReload) Then
                                 If (Trim(CStr(value)) <> "") Then
                                     If Not (AppHost.ActiveDataFactory.GetActiveForm().IsLoadingFile) Then
-                                        AppHost.ActiveDataFactory.GetActiveForm().ColumnInfo.IsReloadRequired = True
+                                        AppHost.ActiveDataFactory.GetActiveForm()._columnSelection.IsReloadRequired = True
                                     End If
                                 End If
                             ElseIf Not (AppHost.ActiveDataFactory.GetActiveForm().IsUndoing) Then
@@ -384,9 +384,9 @@ Partial Module ProcDataHelpers
                             End If
                         End If
                         If (AppHost.ActiveDataFactory.GetActiveForm().IsUndoing) Then
-                            AppHost.ActiveDataFactory.GetActiveForm().ColumnInfo.UndoChanged = True
+                            AppHost.ActiveDataFactory.GetActiveForm()._columnSelection.UndoChanged = True
                         End If
-                        AppHost.ActiveDataFactory.GetActiveForm().ColumnInfo.IsModified = True
+                        AppHost.ActiveDataFactory.GetActiveForm()._columnSelection.IsModified = True
                     End If
                 End If
             ElseIf (field = AppEnums.SettingKey.Two) Then

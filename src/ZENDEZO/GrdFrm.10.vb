@@ -239,25 +239,25 @@ Partial Public NotInheritable Class GrdFrm
                 Case 6      'Edit Date
                     ' Edit Date sets 0 and Edit Text sets 1 on the shared edit state before the
                     ' same find and replace form is shown.
-                    CellEditState.EditDateFormat = 0
+                    _outputProcessor.OptionsNumber = 0
                     If _activeViewKind = AppEnums.ActiveTarget.Pressed Then
                         If SplitMode = AppEnums.DataStore.Disabled Then
-                            ' An empty cell leaves EditValue as it was from the last use.
+                            ' An empty cell leaves FindStr as it was from the last use.
                             If PreviewSheet.ActiveCell.Value IsNot Nothing Then
-                                CellEditState.EditValue = CStr(PreviewSheet.ActiveCell.Value)
+                                _outputProcessor.FindStr = CStr(PreviewSheet.ActiveCell.Value)
                             End If
                         Else
                             If GetSheetView2().ActiveCell.Value IsNot Nothing Then
-                                CellEditState.EditValue = CStr(GetSheetView2().ActiveCell.Value)
+                                _outputProcessor.FindStr = CStr(GetSheetView2().ActiveCell.Value)
                             End If
                         End If
                     ElseIf _activeViewKind = AppEnums.ActiveTarget.Disabled Then
                         If GetSheetView().ActiveCell.Value IsNot Nothing Then
-                            CellEditState.EditValue = CStr(GetSheetView().ActiveCell.Value)
+                            _outputProcessor.FindStr = CStr(GetSheetView().ActiveCell.Value)
                         End If
                     Else
                         If Sheet.ActiveCell.Value IsNot Nothing Then
-                            CellEditState.EditValue = CStr(Sheet.ActiveCell.Value)
+                            _outputProcessor.FindStr = CStr(Sheet.ActiveCell.Value)
                         End If
                     End If
                     ' The form is shown modeless, then given focus so typing goes to it.
@@ -273,23 +273,23 @@ Partial Public NotInheritable Class GrdFrm
                         Spread.UndoManager.PerformUndoAction(FillAction)
                     End If
                 Case 8      'Edit Text
-                    CellEditState.EditDateFormat = 1
+                    _outputProcessor.OptionsNumber = 1
                     'Show the form to edit the current value
                     If _activeViewKind = AppEnums.ActiveTarget.Pressed Then
                         If SplitMode = AppEnums.DataStore.Disabled Then
                             If PreviewSheet.ActiveCell.Value IsNot Nothing Then
-                                CellEditState.EditValue = CStr(PreviewSheet.ActiveCell.Value)
+                                _outputProcessor.FindStr = CStr(PreviewSheet.ActiveCell.Value)
                             End If
                         Else
                             If GetSheetView2().ActiveCell.Value IsNot Nothing Then
-                                CellEditState.EditValue = CStr(GetSheetView2().ActiveCell.Value)
+                                _outputProcessor.FindStr = CStr(GetSheetView2().ActiveCell.Value)
                             End If
                         End If
                         AppHost.Forms.GetSpreadFindReplaceForm().Show()
                         AppHost.Forms.GetSpreadFindReplaceForm().Focus()
                     ElseIf _activeViewKind = AppEnums.ActiveTarget.Normal Then
                         If Sheet.ActiveCell.Value IsNot Nothing Then
-                            CellEditState.EditValue = CStr(Sheet.ActiveCell.Value)
+                            _outputProcessor.FindStr = CStr(Sheet.ActiveCell.Value)
                         End If
                         AppHost.Forms.GetSpreadFindReplaceForm().Show()
                         AppHost.Forms.GetSpreadFindReplaceForm().Focus()

@@ -189,7 +189,7 @@ Partial Public Class PanelFrm
         For Row = 1 To NumFields   'To make this loop work I had to separate out the Field Label adding code from the main loop.  It couldn't add labels for the combos and such while in the loop and add labels for them as well.
             With PanelObjects(Row)
                 ' Page is zero-based, while LayoutPanel1 starts at 1.
-                If .Type <> -1 Then AddFieldObject(.Page + 1, .Type, Row, .LblCaption, .Top, .LeftEdge - 8, .LeftEdge2, .Height, .Width)
+                If .Type <> -1 Then LoadPanel1(.Page + 1, .Type, Row, .LblCaption, .Top, .LeftEdge - 8, .LeftEdge2, .Height, .Width)
             End With
         Next Row
         'Make sure the Buttoms, Labels, PicutureBoxes, Checkbox's are always on the very top.

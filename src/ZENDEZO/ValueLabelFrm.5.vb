@@ -77,11 +77,11 @@ Partial Public NotInheritable Class ValueLabelFrm
 
 		If hForm.ShowDialog() = Windows.Forms.DialogResult.OK Then
 			' Clone returns Object, so DirectCast is needed to store it in the worksheet.
-			AppHost.Forms.GetActiveForm().Worksheet.ValueLabels(Index) = DirectCast(hForm._namedList.Clone, AppEnums.ValueLabelListType)
+			AppHost.Forms.GetActiveForm()._exportOptions.ValueLabels(Index) = DirectCast(hForm._namedList.Clone, AppEnums.ValueLabelListType)
 
 			SetValueLabelTable(hForm._namedList)
 
-			AppHost.Forms.GetActiveForm().Worksheet.Modified = True
+			AppHost.Forms.GetActiveForm()._exportOptions.Modified = True
 		End If
 
 		' A form shown with ShowDialog is not disposed when it closes. Its _namedList is read
