@@ -96,7 +96,7 @@ Friend NotInheritable Class InsertCellsUndoAction
 
             ' -----------------------------------------------------------------------------------
             ' UNDO variable values:
-            AppHost.ActiveDataFactory.GetVariableManager().RestoreVariables(Me._settings)
+            AppHost.Forms.GetSpreadStackDataForm().WriteStackedCells(Me._settings)
             ' -----------------------------------------------------------------------------------
             AppHost.ActiveDataFactory.GetActiveForm().GrdFrmLoadedFlag = True
 

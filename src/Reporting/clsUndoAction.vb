@@ -252,7 +252,7 @@ Namespace Reporting
                 ' GrdFrmLoadedFlag is held False while LoadFill runs and is set back to True
                 ' afterwards.
                 AppHost.ActiveDataFactory.GetActiveForm().GrdFrmLoadedFlag = False
-                AppHost.ActiveDataFactory.GetDataLoader().LoadFill(FillData)
+                AppHost.Forms.GetSpreadFillDataForm().FillSpreadSheetData(FillData)
 
                 AppHost.ActiveDataFactory.GetActiveForm().GrdFrmLoadedFlag = True
                 If AppHost.ActiveDataFactory.GetActiveForm()._groupByDefinition.Enabled Or AppHost.ActiveDataFactory.GetActiveForm()._columnSelection.HasSelection Then
