@@ -530,6 +530,20 @@ Partial Public NotInheritable Class GrdFrm
         SetRecalcState(TransOn, DoUndo)
     End Sub
 
+    ''' <summary>
+    ''' Repaints the data and variable-information grids only, while the filter strings are being
+    ''' rewritten (FilterState.NoUpdate): the filter itself is not run again.
+    ''' </summary>
+    Friend Sub RefreshFilter()
+        PreviewSpread.Refresh()
+        Spread.Refresh()
+    End Sub
+
+    ''' <summary>Turns the filter of the data grid on or off once an advanced filter is written, FilterEvaluator.SetFilterState.</summary>
+    Friend Sub SetFilterGrid(ByVal state As Boolean)
+        FilterEvaluator.SetFilterState(state, True)
+    End Sub
+
 #End Region
 
 End Class

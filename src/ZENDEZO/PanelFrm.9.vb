@@ -351,7 +351,7 @@ Partial Public NotInheritable Class PanelFrm
     End Sub
 
     Private Sub OnStepClick(ByVal sender As Object, ByVal e As System.EventArgs)
-        RunNextStep()
+        AutoSetHideOutputChangeQuestion()
     End Sub
 
     Private Sub OnToggleFlagClick(ByVal sender As Object, ByVal e As System.EventArgs)
