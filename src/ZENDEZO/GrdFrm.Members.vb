@@ -531,6 +531,47 @@ Partial Public NotInheritable Class GrdFrm
     End Sub
 
     ''' <summary>
+    ''' Writes the contrast columns that the Create Contrasts tool set up. Source column
+    ''' SelectedRows(g) gets RowCount result columns from ColumnCount + RowCount * (g - 1) on; in
+    ''' each data row, result column level holds Measures(level, k) for the category k whose value
+    ''' Cells(g, k) the row holds. Rows with no category, and rows down to the old data of the
+    ''' result columns (Limit), are left blank.
+    ''' </summary>
+    Friend Sub InsertBlock(ByRef settings As AppEnums.GroupSettings)
+        Dim g, level, k, row, col, category As Integer
+        Dim value As Object
+        Dim kind As Values.DataKind
+
+        EnsureRowCapacity(settings.Depth, 1000)
+        EnsureColumnCapacity(settings.Padding, 256)
+        For g = 1 To settings.LastRow
+            kind = ProcDataHelpers.ToDataType(settings.SelectedRows(g))
+            For row = 1 To Math.Max(settings.Depth, settings.Limit)
+                category = 0
+                If row <= settings.Indexes(g) Then
+                    value = ProcDataHelpers.GetCellValue(Sheet, row, settings.SelectedRows(g))
+                    If value IsNot Nothing AndAlso CStr(value) <> "" Then
+                        For k = 1 To settings.Offset
+                            If DuplicateChecker.ValuesEqual(kind, value, settings.Cells(g, k)) Then
+                                category = k
+                                Exit For
+                            End If
+                        Next k
+                    End If
+                End If
+                For level = 1 To settings.RowCount
+                    col = settings.ColumnCount + settings.RowCount * (g - 1) + level - 1
+                    If category > 0 AndAlso level <= settings.Measures.GetUpperBound(0) AndAlso category <= settings.Measures.GetUpperBound(1) Then
+                        ProcDataHelpers.WriteCellValue(Sheet, row, col, settings.Measures(level, category))
+                    Else
+                        ProcDataHelpers.WriteCellValue(Sheet, row, col, Nothing)
+                    End If
+                Next level
+            Next row
+        Next g
+    End Sub
+
+    ''' <summary>
     ''' Repaints the data and variable-information grids only, while the filter strings are being
     ''' rewritten (FilterState.NoUpdate): the filter itself is not run again.
     ''' </summary>
