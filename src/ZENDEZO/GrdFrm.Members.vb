@@ -431,7 +431,7 @@ Partial Public NotInheritable Class GrdFrm
         Return Menu_Data_Filter_Activate
     End Function
     Friend Function GetPanel13() As RenlevoControls.PanelNC
-        Return PanelNC13
+        Return panel13
     End Function
     Friend Function GetPanelMain() As RenlevoControls.PanelNC
         Return PanelMain
