@@ -4812,12 +4812,12 @@ Partial Class GrdFrm
         '
         'Spread
         '
-        Me.Spread.Sheets.AddRange(New FarPoint.Win.Spread.SheetView() {Me.Sheet})
+        Me.Spread.Sheets.AddRange(New FarPoint.Win.Spread.SheetView() {Me.PreviewSheet})
         Me.Spread.Name = "Spread"
         '
         'PreviewSpread
         '
-        Me.PreviewSpread.Sheets.AddRange(New FarPoint.Win.Spread.SheetView() {Me.PreviewSheet})
+        Me.PreviewSpread.Sheets.AddRange(New FarPoint.Win.Spread.SheetView() {Me.Sheet})
         Me.PreviewSpread.Name = "PreviewSpread"
         '
         'MainSplitter
