@@ -608,9 +608,9 @@ Partial Public NotInheritable Class GSOneMeanT
                 ReDim GSLTU(ItemCount + 1)
                 ReDim GSLTL(ItemCount + 1)
 
-                Call CopyLooksEfficacy(ItemCount + 1, 2.0#, _looks, GSLTU)
+                Call CopyLooks(ItemCount + 1, 2.0#, _looks, GSLTU)
 
-                Call CopyLooksHarm(ItemCount + 1, 2.0#, _looks, GSLTL)
+                Call CopyHarmLooks(ItemCount + 1, 2.0#, _looks, GSLTL)
 
 
                 Call PowerBoundaryTools.ApplySpendingTablesRepeat(GSLTU, _panelFrm)
@@ -682,9 +682,9 @@ Partial Public NotInheritable Class GSOneMeanT
                 ReDim GSLTU(ItemCount + 1)
                 ReDim GSLTL(ItemCount + 1)
 
-                Call CopyLooksEfficacy(ItemCount + 1, 1.0#, _looks, GSLTU)
+                Call CopyLooks(ItemCount + 1, 1.0#, _looks, GSLTU)
 
-                Call CopyLooksEfficacyFutility(ItemCount + 1, 1.0#, _looks, GSLTL)
+                Call CopyFutilityLooks(ItemCount + 1, 1.0#, _looks, GSLTL)
 
                 ReDim PlotOrder(_looks(0).NumStages)
                 For Sides = 0 To _looks(0).NumStages
@@ -741,9 +741,9 @@ Partial Public NotInheritable Class GSOneMeanT
                 ReDim GSLTU(ItemCount + 1)
                 ReDim GSLTL(ItemCount + 1)
 
-                Call CopyLooksEfficacy(ItemCount + 1, 2.0#, _looks, GSLTU)
+                Call CopyLooks(ItemCount + 1, 2.0#, _looks, GSLTU)
 
-                Call CopyLooksEfficacyFutility(ItemCount + 1, 2.0#, _looks, GSLTL)
+                Call CopyFutilityLooks(ItemCount + 1, 2.0#, _looks, GSLTL)
 
                 ReDim PlotOrder(_looks(0).NumStages)
                 For Sides = 0 To _looks(0).NumStages
@@ -807,13 +807,13 @@ Partial Public NotInheritable Class GSOneMeanT
                 ReDim GSLTUL(ItemCount + 1)
                 ReDim GSLTUU(ItemCount + 1)
 
-                Call CopyLooksEfficacy(ItemCount + 1, 2.0#, _looks, GSLTU)
+                Call CopyLooks(ItemCount + 1, 2.0#, _looks, GSLTU)
 
-                Call CopyLooksEfficacyFutility(ItemCount + 1, 2.0#, _looks, GSLTL)
+                Call CopyFutilityLooks(ItemCount + 1, 2.0#, _looks, GSLTL)
 
-                Call CopyLooksHarm(ItemCount + 1, 2.0#, _looks, GSLTUL)
+                Call CopyHarmLooks(ItemCount + 1, 2.0#, _looks, GSLTUL)
 
-                Call CopyLooksHarmFutility(ItemCount + 1, 2.0#, _looks, GSLTUU)
+                Call CopyHarmFutilityLooks(ItemCount + 1, 2.0#, _looks, GSLTUU)
 
                 ReDim PlotOrder(_looks(0).NumStages)
                 For Sides = 0 To _looks(0).NumStages
@@ -922,9 +922,9 @@ Partial Public NotInheritable Class GSOneMeanT
                 ReDim GSLT(ItemCount + 1)
                 ReDim GSLTU(ItemCount + 1)
 
-                Call CopyLooksEfficacy(ItemCount + 1, 1.0#, _looks, GSLT)
+                Call CopyLooks(ItemCount + 1, 1.0#, _looks, GSLT)
 
-                Call CopyLooksEfficacyFutility(ItemCount + 1, 1.0#, _looks, GSLTU)
+                Call CopyFutilityLooks(ItemCount + 1, 1.0#, _looks, GSLTU)
 
                 ReDim PlotOrder(_looks(0).NumStages)
                 For Sides = 0 To _looks(0).NumStages
@@ -978,8 +978,8 @@ Partial Public NotInheritable Class GSOneMeanT
                 ReDim GSLTU(ItemCount + 1)
                 ReDim GSLTL(ItemCount + 1)
 
-                Call CopyLooksEfficacy(ItemCount + 1, 2.0#, _looks, GSLTU)
-                Call CopyLooksEfficacyFutility(ItemCount + 1, 2.0#, _looks, GSLTL)
+                Call CopyLooks(ItemCount + 1, 2.0#, _looks, GSLTU)
+                Call CopyFutilityLooks(ItemCount + 1, 2.0#, _looks, GSLTL)
 
                 ReDim PlotOrder(_looks(0).NumStages)
                 For Sides = 0 To _looks(0).NumStages
@@ -1040,11 +1040,11 @@ Partial Public NotInheritable Class GSOneMeanT
                 ReDim GSLTUL(ItemCount + 1)
                 ReDim GSLTUU(ItemCount + 1)
 
-                Call CopyLooksEfficacy(ItemCount + 1, 2.0#, _looks, GSLTU)
+                Call CopyLooks(ItemCount + 1, 2.0#, _looks, GSLTU)
 
-                Call CopyLooksEfficacyFutility(ItemCount + 1, 2.0#, _looks, GSLTL)
-                Call CopyLooksHarm(ItemCount + 1, 2.0#, _looks, GSLTUL)
-                Call CopyLooksHarmFutility(ItemCount + 1, 2.0#, _looks, GSLTUU)
+                Call CopyFutilityLooks(ItemCount + 1, 2.0#, _looks, GSLTL)
+                Call CopyHarmLooks(ItemCount + 1, 2.0#, _looks, GSLTUL)
+                Call CopyHarmFutilityLooks(ItemCount + 1, 2.0#, _looks, GSLTUU)
 
                 ReDim PlotOrder(_looks(0).NumStages)
                 For Sides = 0 To _looks(0).NumStages

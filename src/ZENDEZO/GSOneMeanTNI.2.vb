@@ -531,8 +531,8 @@ Partial Public NotInheritable Class GSOneMeanTNI
 					ReDim HarmLooks(_lookCount + 1)
 					' Efficacy and harm are computed as two separate problems and joined stage by
 					' stage below.
-					PrepareEfficacyLooks(_lookCount + 1, 2, _looks, EffLooks)
-					PrepareHarmLooks(_lookCount + 1, 2, _looks, HarmLooks)
+					CopyLooks(_lookCount + 1, 2, _looks, EffLooks)
+					CopyHarmLooks(_lookCount + 1, 2, _looks, HarmLooks)
 					PowerBoundaryTools.ApplySpendingTablesRepeat(EffLooks, _panelForm)
 					PowerBoundaryTools.ApplySpendingTablesRepeat(HarmLooks, _panelForm)
 					For K = 0 To _lookCount + 1
@@ -583,8 +583,8 @@ Partial Public NotInheritable Class GSOneMeanTNI
 				Case 4
 					ReDim EffLooks(_lookCount + 1)
 					ReDim FutLooks(_lookCount + 1)
-					PrepareEfficacyLooks(_lookCount + 1, 1, _looks, EffLooks)
-					PrepareFutilityLooks(_lookCount + 1, 1, _looks, FutLooks)
+					CopyLooks(_lookCount + 1, 1, _looks, EffLooks)
+					CopyFutilityLooks(_lookCount + 1, 1, _looks, FutLooks)
 					' One stage index per slot, all starting at zero. A non-overlapping design
 					' never moves them.
 					ReDim _stageIndexes(_looks(0).NumStages)
@@ -627,8 +627,8 @@ Partial Public NotInheritable Class GSOneMeanTNI
 				Case 5
 					ReDim EffLooks(_lookCount + 1)
 					ReDim FutLooks(_lookCount + 1)
-					PrepareEfficacyLooks(_lookCount + 1, 2, _looks, EffLooks)
-					PrepareFutilityLooks(_lookCount + 1, 2, _looks, FutLooks)
+					CopyLooks(_lookCount + 1, 2, _looks, EffLooks)
+					CopyFutilityLooks(_lookCount + 1, 2, _looks, FutLooks)
 					ReDim _stageIndexes(_looks(0).NumStages)
 					For _iterationCount = 0 To _looks(0).NumStages
 						_stageIndexes(_iterationCount) = 0
@@ -682,10 +682,10 @@ Partial Public NotInheritable Class GSOneMeanTNI
 					ReDim FutLooks(_lookCount + 1)
 					ReDim HarmLooks(_lookCount + 1)
 					ReDim HarmFutLooks(_lookCount + 1)
-					PrepareEfficacyLooks(_lookCount + 1, 2, _looks, EffLooks)
-					PrepareFutilityLooks(_lookCount + 1, 2, _looks, FutLooks)
-					PrepareHarmLooks(_lookCount + 1, 2, _looks, HarmLooks)
-					PrepareHarmFutilityLooks(_lookCount + 1, 2, _looks, HarmFutLooks)
+					CopyLooks(_lookCount + 1, 2, _looks, EffLooks)
+					CopyFutilityLooks(_lookCount + 1, 2, _looks, FutLooks)
+					CopyHarmLooks(_lookCount + 1, 2, _looks, HarmLooks)
+					CopyHarmFutilityLooks(_lookCount + 1, 2, _looks, HarmFutLooks)
 					ReDim _stageIndexes(_looks(0).NumStages)
 					For _iterationCount = 0 To _looks(0).NumStages
 						_stageIndexes(_iterationCount) = 0
@@ -779,8 +779,8 @@ NextNormApprox:
 				Case 7
 					ReDim EffLooks(_lookCount + 1)
 					ReDim FutLooks(_lookCount + 1)
-					PrepareEfficacyLooks(_lookCount + 1, 1, _looks, EffLooks)
-					PrepareFutilityLooks(_lookCount + 1, 1, _looks, FutLooks)
+					CopyLooks(_lookCount + 1, 1, _looks, EffLooks)
+					CopyFutilityLooks(_lookCount + 1, 1, _looks, FutLooks)
 					ReDim _stageIndexes(_looks(0).NumStages)
 					For _iterationCount = 0 To _looks(0).NumStages
 						_stageIndexes(_iterationCount) = 0
@@ -818,8 +818,8 @@ NextNormApprox:
 				Case 8
 					ReDim EffLooks(_lookCount + 1)
 					ReDim FutLooks(_lookCount + 1)
-					PrepareEfficacyLooks(_lookCount + 1, 2, _looks, EffLooks)
-					PrepareFutilityLooks(_lookCount + 1, 2, _looks, FutLooks)
+					CopyLooks(_lookCount + 1, 2, _looks, EffLooks)
+					CopyFutilityLooks(_lookCount + 1, 2, _looks, FutLooks)
 					ReDim _stageIndexes(_looks(0).NumStages)
 					For _iterationCount = 0 To _looks(0).NumStages
 						_stageIndexes(_iterationCount) = 0
@@ -866,10 +866,10 @@ NextNormApprox2:
 					ReDim FutLooks(_lookCount + 1)
 					ReDim HarmLooks(_lookCount + 1)
 					ReDim HarmFutLooks(_lookCount + 1)
-					PrepareEfficacyLooks(_lookCount + 1, 2, _looks, EffLooks)
-					PrepareFutilityLooks(_lookCount + 1, 2, _looks, FutLooks)
-					PrepareHarmLooks(_lookCount + 1, 2, _looks, HarmLooks)
-					PrepareHarmFutilityLooks(_lookCount + 1, 2, _looks, HarmFutLooks)
+					CopyLooks(_lookCount + 1, 2, _looks, EffLooks)
+					CopyFutilityLooks(_lookCount + 1, 2, _looks, FutLooks)
+					CopyHarmLooks(_lookCount + 1, 2, _looks, HarmLooks)
+					CopyHarmFutilityLooks(_lookCount + 1, 2, _looks, HarmFutLooks)
 					ReDim _stageIndexes(_looks(0).NumStages)
 					For _iterationCount = 0 To _looks(0).NumStages
 						_stageIndexes(_iterationCount) = 0

@@ -890,8 +890,8 @@ Partial Public NotInheritable Class GSOneMeanZNI
                     Dim Lookb(LookCount + 1) As GroupSequentialModule.LookType
                     ' BE and BH are computed as separate boundaries in their own working arrays,
                     ' each with factor 2.0.
-                    CopyLooksForBE(LookCount + 1, 2.0, Looks, Looka)
-                    CopyLooksForBH(LookCount + 1, 2.0, Looks, Lookb)
+                    CopyLooks(LookCount + 1, 2.0, Looks, Looka)
+                    CopyHarmLooks(LookCount + 1, 2.0, Looks, Lookb)
                     PowerBoundaryTools.ApplySpendingTablesRepeat(Looka, _panelFrm)
                     PowerBoundaryTools.ApplySpendingTablesRepeat(Lookb, _panelFrm)
 
@@ -945,8 +945,8 @@ Partial Public NotInheritable Class GSOneMeanZNI
                 Case 4
                     Dim Looka(LookCount + 1) As GroupSequentialModule.LookType
                     Dim Lookb(LookCount + 1) As GroupSequentialModule.LookType
-                    CopyLooksForBE(LookCount + 1, 1.0, Looks, Looka)
-                    CopyLooksForBFE(LookCount + 1, 1.0, Looks, Lookb)
+                    CopyLooks(LookCount + 1, 1.0, Looks, Looka)
+                    CopyFutilityLooks(LookCount + 1, 1.0, Looks, Lookb)
 
                     ' Orders starts at 0 for every stage. The one-sided futility designs never
                     ' raise it.
@@ -990,8 +990,8 @@ Partial Public NotInheritable Class GSOneMeanZNI
                 Case 5
                     Dim Looka(LookCount + 1) As GroupSequentialModule.LookType
                     Dim Lookb(LookCount + 1) As GroupSequentialModule.LookType
-                    CopyLooksForBE(LookCount + 1, 2.0, Looks, Looka)
-                    CopyLooksForBFE(LookCount + 1, 2.0, Looks, Lookb)
+                    CopyLooks(LookCount + 1, 2.0, Looks, Looka)
+                    CopyFutilityLooks(LookCount + 1, 2.0, Looks, Lookb)
 
                     ReDim Orders(Looks(0).NumStages)
                     For Index = 0 To Looks(0).NumStages
@@ -1050,10 +1050,10 @@ Partial Public NotInheritable Class GSOneMeanZNI
                     Dim Lookb(LookCount + 1) As GroupSequentialModule.LookType
                     Dim Lookc(LookCount + 1) As GroupSequentialModule.LookType
                     Dim Lookd(LookCount + 1) As GroupSequentialModule.LookType
-                    CopyLooksForBE(LookCount + 1, 2.0, Looks, Looka)
-                    CopyLooksForBFE(LookCount + 1, 2.0, Looks, Lookb)
-                    CopyLooksForBH(LookCount + 1, 2.0, Looks, Lookc)
-                    CopyLooksForBFH(LookCount + 1, 2.0, Looks, Lookd)
+                    CopyLooks(LookCount + 1, 2.0, Looks, Looka)
+                    CopyFutilityLooks(LookCount + 1, 2.0, Looks, Lookb)
+                    CopyHarmLooks(LookCount + 1, 2.0, Looks, Lookc)
+                    CopyHarmFutilityLooks(LookCount + 1, 2.0, Looks, Lookd)
 
                     ReDim Orders(Looks(0).NumStages)
                     For Index = 0 To Looks(0).NumStages
@@ -1149,8 +1149,8 @@ Partial Public NotInheritable Class GSOneMeanZNI
                 Case 7
                     Dim Looka(LookCount + 1) As GroupSequentialModule.LookType
                     Dim Lookb(LookCount + 1) As GroupSequentialModule.LookType
-                    CopyLooksForBE(LookCount + 1, 1.0, Looks, Looka)
-                    CopyLooksForBFE(LookCount + 1, 1.0, Looks, Lookb)
+                    CopyLooks(LookCount + 1, 1.0, Looks, Looka)
+                    CopyFutilityLooks(LookCount + 1, 1.0, Looks, Lookb)
 
                     ReDim Orders(Looks(0).NumStages)
                     For Index = 0 To Looks(0).NumStages
@@ -1191,8 +1191,8 @@ Partial Public NotInheritable Class GSOneMeanZNI
                 Case 8
                     Dim Looka(LookCount + 1) As GroupSequentialModule.LookType
                     Dim Lookb(LookCount + 1) As GroupSequentialModule.LookType
-                    CopyLooksForBE(LookCount + 1, 2.0, Looks, Looka)
-                    CopyLooksForBFE(LookCount + 1, 2.0, Looks, Lookb)
+                    CopyLooks(LookCount + 1, 2.0, Looks, Looka)
+                    CopyFutilityLooks(LookCount + 1, 2.0, Looks, Lookb)
 
                     ReDim Orders(Looks(0).NumStages)
                     For Index = 0 To Looks(0).NumStages
@@ -1245,10 +1245,10 @@ Partial Public NotInheritable Class GSOneMeanZNI
                     Dim Lookb(LookCount + 1) As GroupSequentialModule.LookType
                     Dim Lookc(LookCount + 1) As GroupSequentialModule.LookType
                     Dim Lookd(LookCount + 1) As GroupSequentialModule.LookType
-                    CopyLooksForBE(LookCount + 1, 2.0, Looks, Looka)
-                    CopyLooksForBFE(LookCount + 1, 2.0, Looks, Lookb)
-                    CopyLooksForBH(LookCount + 1, 2.0, Looks, Lookc)
-                    CopyLooksForBFH(LookCount + 1, 2.0, Looks, Lookd)
+                    CopyLooks(LookCount + 1, 2.0, Looks, Looka)
+                    CopyFutilityLooks(LookCount + 1, 2.0, Looks, Lookb)
+                    CopyHarmLooks(LookCount + 1, 2.0, Looks, Lookc)
+                    CopyHarmFutilityLooks(LookCount + 1, 2.0, Looks, Lookd)
 
                     ReDim Orders(Looks(0).NumStages)
                     For Index = 0 To Looks(0).NumStages

@@ -574,8 +574,8 @@ Namespace ZENDEZO
                 Case 3
                     Dim lookBE(LastIndex + 1) As GroupSequentialModule.LookType
                     Dim lookBH(LastIndex + 1) As GroupSequentialModule.LookType
-                    FillEfficacyLooks(LastIndex + 1, 2.0R, Looks, lookBE)
-                    FillHarmLooks(LastIndex + 1, 2.0R, Looks, lookBH)
+                    CopyLooks(LastIndex + 1, 2.0R, Looks, lookBE)
+                    CopyHarmLooks(LastIndex + 1, 2.0R, Looks, lookBH)
                     PowerBoundaryTools.ApplySpendingTablesRepeat(lookBE, OwnerPanel)
                     PowerBoundaryTools.ApplySpendingTablesRepeat(lookBH, OwnerPanel)
                     ' Looks is replaced wholesale by clones of the efficacy copies.
@@ -629,8 +629,8 @@ Namespace ZENDEZO
                 Case 4
                     Dim lookBE(LastIndex + 1) As GroupSequentialModule.LookType
                     Dim lookBFE(LastIndex + 1) As GroupSequentialModule.LookType
-                    FillEfficacyLooks(LastIndex + 1, 1.0R, Looks, lookBE)
-                    FillFutilityLooks(LastIndex + 1, 1.0R, Looks, lookBFE)
+                    CopyLooks(LastIndex + 1, 1.0R, Looks, lookBE)
+                    CopyFutilityLooks(LastIndex + 1, 1.0R, Looks, lookBFE)
                     ' All counts start at zero before the first spending pass. The overlap scans
                     ' below only ever raise them.
                     ReDim SubjectIndexes(Looks(0).NumStages)
@@ -675,8 +675,8 @@ Namespace ZENDEZO
                 Case 5
                     Dim lookBE(LastIndex + 1) As GroupSequentialModule.LookType
                     Dim lookBFE(LastIndex + 1) As GroupSequentialModule.LookType
-                    FillEfficacyLooks(LastIndex + 1, 2.0R, Looks, lookBE)
-                    FillFutilityLooks(LastIndex + 1, 2.0R, Looks, lookBFE)
+                    CopyLooks(LastIndex + 1, 2.0R, Looks, lookBE)
+                    CopyFutilityLooks(LastIndex + 1, 2.0R, Looks, lookBFE)
                     ReDim SubjectIndexes(Looks(0).NumStages)
                     For PlotStyleIndex = 0 To Looks(0).NumStages
                         SubjectIndexes(PlotStyleIndex) = 0
@@ -731,10 +731,10 @@ Namespace ZENDEZO
                     Dim lookBFE(LastIndex + 1) As GroupSequentialModule.LookType
                     Dim lookBH(LastIndex + 1) As GroupSequentialModule.LookType
                     Dim lookBFH(LastIndex + 1) As GroupSequentialModule.LookType
-                    FillEfficacyLooks(LastIndex + 1, 2.0R, Looks, lookBE)
-                    FillFutilityLooks(LastIndex + 1, 2.0R, Looks, lookBFE)
-                    FillHarmLooks(LastIndex + 1, 2.0R, Looks, lookBH)
-                    FillHarmFutilityLooks(LastIndex + 1, 2.0R, Looks, lookBFH)
+                    CopyLooks(LastIndex + 1, 2.0R, Looks, lookBE)
+                    CopyFutilityLooks(LastIndex + 1, 2.0R, Looks, lookBFE)
+                    CopyHarmLooks(LastIndex + 1, 2.0R, Looks, lookBH)
+                    CopyHarmFutilityLooks(LastIndex + 1, 2.0R, Looks, lookBFH)
                     ReDim SubjectIndexes(Looks(0).NumStages)
                     For PlotStyleIndex = 0 To Looks(0).NumStages
                         SubjectIndexes(PlotStyleIndex) = 0
@@ -827,8 +827,8 @@ Namespace ZENDEZO
                 Case 7
                     Dim lookBE(LastIndex + 1) As GroupSequentialModule.LookType
                     Dim lookBFE(LastIndex + 1) As GroupSequentialModule.LookType
-                    FillEfficacyLooks(LastIndex + 1, 1.0R, Looks, lookBE)
-                    FillFutilityLooks(LastIndex + 1, 1.0R, Looks, lookBFE)
+                    CopyLooks(LastIndex + 1, 1.0R, Looks, lookBE)
+                    CopyFutilityLooks(LastIndex + 1, 1.0R, Looks, lookBFE)
                     ReDim SubjectIndexes(Looks(0).NumStages)
                     For PlotStyleIndex = 0 To Looks(0).NumStages
                         SubjectIndexes(PlotStyleIndex) = 0
@@ -867,8 +867,8 @@ Namespace ZENDEZO
                 Case 8
                     Dim lookBE(LastIndex + 1) As GroupSequentialModule.LookType
                     Dim lookBFE(LastIndex + 1) As GroupSequentialModule.LookType
-                    FillEfficacyLooks(LastIndex + 1, 2.0R, Looks, lookBE)
-                    FillFutilityLooks(LastIndex + 1, 2.0R, Looks, lookBFE)
+                    CopyLooks(LastIndex + 1, 2.0R, Looks, lookBE)
+                    CopyFutilityLooks(LastIndex + 1, 2.0R, Looks, lookBFE)
                     ReDim SubjectIndexes(Looks(0).NumStages)
                     For PlotStyleIndex = 0 To Looks(0).NumStages
                         SubjectIndexes(PlotStyleIndex) = 0
@@ -915,10 +915,10 @@ Namespace ZENDEZO
                     Dim lookBFE(LastIndex + 1) As GroupSequentialModule.LookType
                     Dim lookBH(LastIndex + 1) As GroupSequentialModule.LookType
                     Dim lookBFH(LastIndex + 1) As GroupSequentialModule.LookType
-                    FillEfficacyLooks(LastIndex + 1, 2.0R, Looks, lookBE)
-                    FillFutilityLooks(LastIndex + 1, 2.0R, Looks, lookBFE)
-                    FillHarmLooks(LastIndex + 1, 2.0R, Looks, lookBH)
-                    FillHarmFutilityLooks(LastIndex + 1, 2.0R, Looks, lookBFH)
+                    CopyLooks(LastIndex + 1, 2.0R, Looks, lookBE)
+                    CopyFutilityLooks(LastIndex + 1, 2.0R, Looks, lookBFE)
+                    CopyHarmLooks(LastIndex + 1, 2.0R, Looks, lookBH)
+                    CopyHarmFutilityLooks(LastIndex + 1, 2.0R, Looks, lookBFH)
                     ReDim SubjectIndexes(Looks(0).NumStages)
                     For PlotStyleIndex = 0 To Looks(0).NumStages
                         SubjectIndexes(PlotStyleIndex) = 0

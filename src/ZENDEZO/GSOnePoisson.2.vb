@@ -523,7 +523,7 @@ Namespace ZENDEZO
             ' Looks(0) is copied into stages 1 to NumStages only after the proportion check
             ' passes. That way every stage starts from the same settings.
             For cr = 1 To Looks(0).NumStages
-                Call CopyLook(Looks(0), Looks(cr))
+                Call CopyLookSettings(Looks(0), Looks(cr))
             Next cr
             ' Each look from 0 to TopMargin gets NominalLevel and LoBndZ arrays indexed 0 to
             ' NumStages. ReDim without Preserve clears any earlier values. The design blocks then

@@ -585,7 +585,7 @@ Partial Public NotInheritable Class GSOnePoissonNI
 		' Look 0's boundary function settings are copied to every stage before their arrays are
 		' resized below.
 		For Lcv = 1 To _looks(0).NumStages
-			Call CopyBoundaryObjectFunctionToLowerStagesNI(_looks(0), _looks(Lcv))
+			Call CopyLookSettings(_looks(0), _looks(Lcv))
 		Next Lcv
 
 		' All four boundary sets are resized for every look, including sets the chosen design

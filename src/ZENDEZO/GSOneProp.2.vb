@@ -514,7 +514,7 @@ Partial Public NotInheritable Class GSOneProp
 			' Every look from 1 to NumStages is seeded from the design inputs in _looks(0) before
 			' any bound arrays are sized.
 			For k As Integer = 1 To _looks(0).NumStages
-				BoundInit(_looks(0), _looks(k))
+				CopyLookSettings(_looks(0), _looks(k))
 			Next
 
 			' The bound arrays are sized per row to that row's own NumStages, so rows can differ
@@ -562,8 +562,8 @@ Partial Public NotInheritable Class GSOneProp
 				Case 3
 					Dim Look1(Count + 1) As GroupSequentialModule.LookType
 					Dim Look2(Count + 1) As GroupSequentialModule.LookType
-					SetupLooksBE(Count + 1, 2, _looks, Look1)
-					SetupLooksBH(Count + 1, 2, _looks, Look2)
+					CopyLooks(Count + 1, 2, _looks, Look1)
+					CopyHarmLooks(Count + 1, 2, _looks, Look2)
 					PowerBoundaryTools.ApplySpendingTablesRepeat(Look1, _panelForm)
 					PowerBoundaryTools.ApplySpendingTablesRepeat(Look2, _panelForm)
 					' The Look1 clones overwrite every _looks entry, including the hypothesis and
@@ -617,8 +617,8 @@ Partial Public NotInheritable Class GSOneProp
 				Case 4
 					Dim Look1(Count + 1) As GroupSequentialModule.LookType
 					Dim Look2(Count + 1) As GroupSequentialModule.LookType
-					SetupLooksBE(Count + 1, 1, _looks, Look1)
-					SetupLooksBFE(Count + 1, 1, _looks, Look2)
+					CopyLooks(Count + 1, 1, _looks, Look1)
+					CopyFutilityLooks(Count + 1, 1, _looks, Look2)
 					' All counts start at zero, and for design 4 they stay zero.
 					ReDim SubjectCounts(_looks(0).NumStages)
 					For EnrollmentPeriods = 0 To _looks(0).NumStages
@@ -664,8 +664,8 @@ Partial Public NotInheritable Class GSOneProp
 				Case 5
 					Dim Look1(Count + 1) As GroupSequentialModule.LookType
 					Dim Look2(Count + 1) As GroupSequentialModule.LookType
-					SetupLooksBE(Count + 1, 2, _looks, Look1)
-					SetupLooksBFE(Count + 1, 2, _looks, Look2)
+					CopyLooks(Count + 1, 2, _looks, Look1)
+					CopyFutilityLooks(Count + 1, 2, _looks, Look2)
 					ReDim SubjectCounts(_looks(0).NumStages)
 					For EnrollmentPeriods = 0 To _looks(0).NumStages
 						SubjectCounts(EnrollmentPeriods) = 0
@@ -718,10 +718,10 @@ Partial Public NotInheritable Class GSOneProp
 					Dim Look2(Count + 1) As GroupSequentialModule.LookType
 					Dim Look3(Count + 1) As GroupSequentialModule.LookType
 					Dim Look4(Count + 1) As GroupSequentialModule.LookType
-					SetupLooksBE(Count + 1, 2, _looks, Look1)
-					SetupLooksBFE(Count + 1, 2, _looks, Look2)
-					SetupLooksBH(Count + 1, 2, _looks, Look3)
-					SetupLooksBFH(Count + 1, 2, _looks, Look4)
+					CopyLooks(Count + 1, 2, _looks, Look1)
+					CopyFutilityLooks(Count + 1, 2, _looks, Look2)
+					CopyHarmLooks(Count + 1, 2, _looks, Look3)
+					CopyHarmFutilityLooks(Count + 1, 2, _looks, Look4)
 					ReDim SubjectCounts(_looks(0).NumStages)
 					For EnrollmentPeriods = 0 To _looks(0).NumStages
 						SubjectCounts(EnrollmentPeriods) = 0
@@ -815,8 +815,8 @@ Partial Public NotInheritable Class GSOneProp
 				Case 7
 					Dim Look1(Count + 1) As GroupSequentialModule.LookType
 					Dim Look2(Count + 1) As GroupSequentialModule.LookType
-					SetupLooksBE(Count + 1, 1, _looks, Look1)
-					SetupLooksBFE(Count + 1, 1, _looks, Look2)
+					CopyLooks(Count + 1, 1, _looks, Look1)
+					CopyFutilityLooks(Count + 1, 1, _looks, Look2)
 					ReDim SubjectCounts(_looks(0).NumStages)
 					For EnrollmentPeriods = 0 To _looks(0).NumStages
 						SubjectCounts(EnrollmentPeriods) = 0
@@ -853,8 +853,8 @@ Partial Public NotInheritable Class GSOneProp
 				Case 8
 					Dim Look1(Count + 1) As GroupSequentialModule.LookType
 					Dim Look2(Count + 1) As GroupSequentialModule.LookType
-					SetupLooksBE(Count + 1, 2, _looks, Look1)
-					SetupLooksBFE(Count + 1, 2, _looks, Look2)
+					CopyLooks(Count + 1, 2, _looks, Look1)
+					CopyFutilityLooks(Count + 1, 2, _looks, Look2)
 					ReDim SubjectCounts(_looks(0).NumStages)
 					For EnrollmentPeriods = 0 To _looks(0).NumStages
 						SubjectCounts(EnrollmentPeriods) = 0
@@ -900,10 +900,10 @@ Partial Public NotInheritable Class GSOneProp
 					Dim Look2(Count + 1) As GroupSequentialModule.LookType
 					Dim Look3(Count + 1) As GroupSequentialModule.LookType
 					Dim Look4(Count + 1) As GroupSequentialModule.LookType
-					SetupLooksBE(Count + 1, 2, _looks, Look1)
-					SetupLooksBFE(Count + 1, 2, _looks, Look2)
-					SetupLooksBH(Count + 1, 2, _looks, Look3)
-					SetupLooksBFH(Count + 1, 2, _looks, Look4)
+					CopyLooks(Count + 1, 2, _looks, Look1)
+					CopyFutilityLooks(Count + 1, 2, _looks, Look2)
+					CopyHarmLooks(Count + 1, 2, _looks, Look3)
+					CopyHarmFutilityLooks(Count + 1, 2, _looks, Look4)
 					ReDim SubjectCounts(_looks(0).NumStages)
 					For EnrollmentPeriods = 0 To _looks(0).NumStages
 						SubjectCounts(EnrollmentPeriods) = 0

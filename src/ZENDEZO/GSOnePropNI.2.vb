@@ -663,8 +663,8 @@ Namespace ZENDEZO
 				Case 3
 					Dim effLooks(_stageCount + 1) As GroupSequentialModule.LookType
 					Dim harmLooks(_stageCount + 1) As GroupSequentialModule.LookType
-					PrepareEfficacyLooks(_stageCount + 1, 2.0#, _looks, effLooks)
-					PrepareHarmLooks(_stageCount + 1, 2.0#, _looks, harmLooks)
+					CopyLooks(_stageCount + 1, 2.0#, _looks, effLooks)
+					CopyHarmLooks(_stageCount + 1, 2.0#, _looks, harmLooks)
 					PowerBoundaryTools.ApplySpendingTablesRepeat(effLooks, _panelForm)
 					PowerBoundaryTools.ApplySpendingTablesRepeat(harmLooks, _panelForm)
 
@@ -716,8 +716,8 @@ Namespace ZENDEZO
 				Case 4
 					Dim effLooks(_stageCount + 1) As GroupSequentialModule.LookType
 					Dim futLooks(_stageCount + 1) As GroupSequentialModule.LookType
-					PrepareEfficacyLooks(_stageCount + 1, 1.0#, _looks, effLooks)
-					PrepareFutilityLooks(_stageCount + 1, 1.0#, _looks, futLooks)
+					CopyLooks(_stageCount + 1, 1.0#, _looks, effLooks)
+					CopyFutilityLooks(_stageCount + 1, 1.0#, _looks, futLooks)
 					' Indices starts at zero for every look. The dual spending routine reads it to
 					' decide how far to extend the boundaries.
 					ReDim Indices(_looks(0).NumStages)
@@ -767,8 +767,8 @@ Namespace ZENDEZO
 				Case 5
 					Dim effLooks(_stageCount + 1) As GroupSequentialModule.LookType
 					Dim futLooks(_stageCount + 1) As GroupSequentialModule.LookType
-					PrepareEfficacyLooks(_stageCount + 1, 2.0#, _looks, effLooks)
-					PrepareFutilityLooks(_stageCount + 1, 2.0#, _looks, futLooks)
+					CopyLooks(_stageCount + 1, 2.0#, _looks, effLooks)
+					CopyFutilityLooks(_stageCount + 1, 2.0#, _looks, futLooks)
 
 					ReDim Indices(_looks(0).NumStages)
 					'' NEED to Save BE LOW Bounds For Augment Boundary Extension
@@ -827,10 +827,10 @@ Namespace ZENDEZO
 					Dim harmLooks(_stageCount + 1) As GroupSequentialModule.LookType
 					Dim harmFutLooks(_stageCount + 1) As GroupSequentialModule.LookType
 
-					PrepareEfficacyLooks(_stageCount + 1, 2.0#, _looks, effLooks)
-					PrepareFutilityLooks(_stageCount + 1, 2.0#, _looks, futLooks)
-					PrepareHarmLooks(_stageCount + 1, 2.0#, _looks, harmLooks)
-					PrepareHarmFutilityLooks(_stageCount + 1, 2.0#, _looks, harmFutLooks)
+					CopyLooks(_stageCount + 1, 2.0#, _looks, effLooks)
+					CopyFutilityLooks(_stageCount + 1, 2.0#, _looks, futLooks)
+					CopyHarmLooks(_stageCount + 1, 2.0#, _looks, harmLooks)
+					CopyHarmFutilityLooks(_stageCount + 1, 2.0#, _looks, harmFutLooks)
 
 					ReDim Indices(_looks(0).NumStages)
 					'' NEED to Save BE LOW Bounds For Augment Boundary Extension
@@ -946,8 +946,8 @@ Namespace ZENDEZO
 				Case 7
 					Dim effLooks(_stageCount + 1) As GroupSequentialModule.LookType
 					Dim futLooks(_stageCount + 1) As GroupSequentialModule.LookType
-					PrepareEfficacyLooks(_stageCount + 1, 1.0#, _looks, effLooks)
-					PrepareFutilityLooks(_stageCount + 1, 1.0#, _looks, futLooks)
+					CopyLooks(_stageCount + 1, 1.0#, _looks, effLooks)
+					CopyFutilityLooks(_stageCount + 1, 1.0#, _looks, futLooks)
 
 					ReDim Indices(_looks(0).NumStages)
 					'' NEED to Save BE LOW Bounds For Augment Boundary Extension
@@ -990,8 +990,8 @@ Namespace ZENDEZO
 					Dim effLooks(_stageCount + 1) As GroupSequentialModule.LookType
 					Dim futLooks(_stageCount + 1) As GroupSequentialModule.LookType
 
-					PrepareEfficacyLooks(_stageCount + 1, 2.0#, _looks, effLooks)
-					PrepareFutilityLooks(_stageCount + 1, 2.0#, _looks, futLooks)
+					CopyLooks(_stageCount + 1, 2.0#, _looks, effLooks)
+					CopyFutilityLooks(_stageCount + 1, 2.0#, _looks, futLooks)
 
 					ReDim Indices(_looks(0).NumStages)
 					'' NEED to Save BE LOW Bounds For Augment Boundary Extension
@@ -1047,10 +1047,10 @@ Namespace ZENDEZO
 					Dim harmLooks(_stageCount + 1) As GroupSequentialModule.LookType
 					Dim harmFutLooks(_stageCount + 1) As GroupSequentialModule.LookType
 
-					PrepareEfficacyLooks(_stageCount + 1, 2.0#, _looks, effLooks)
-					PrepareFutilityLooks(_stageCount + 1, 2.0#, _looks, futLooks)
-					PrepareHarmLooks(_stageCount + 1, 2.0#, _looks, harmLooks)
-					PrepareHarmFutilityLooks(_stageCount + 1, 2.0#, _looks, harmFutLooks)
+					CopyLooks(_stageCount + 1, 2.0#, _looks, effLooks)
+					CopyFutilityLooks(_stageCount + 1, 2.0#, _looks, futLooks)
+					CopyHarmLooks(_stageCount + 1, 2.0#, _looks, harmLooks)
+					CopyHarmFutilityLooks(_stageCount + 1, 2.0#, _looks, harmFutLooks)
 
 					ReDim Indices(_looks(0).NumStages)
 					'' NEED to Save BE LOW Bounds For Augment Boundary Extension

@@ -539,9 +539,9 @@ Partial Public NotInheritable Class GSOnePropSM
                 ' The looks are copied into a temporary array for the spending routine and then
                 ' copied back into _looks.
                 Dim tempLooks(_lookCount + 1) As Reporting.GroupSequentialModule.LookType
-                BuildLookCopy(_lookCount + 1, 1, _looks, tempLooks)
+                CopyLooks(_lookCount + 1, 1, _looks, tempLooks)
                 Reporting.PowerBoundaryTools.ApplySpendingTablesRepeat(tempLooks, _hostPanel)
-                BuildLookCopy(_lookCount + 1, 1, tempLooks, _looks)
+                CopyLooks(_lookCount + 1, 1, tempLooks, _looks)
                 For _currentStage = 0 To _lastLook
                     For k = 1 To _looks(_currentStage).NumStages
                         _looks(_currentStage).BE.LoBndZ(k) = _looks(_currentStage).Del(1).EffBndLow(k)
@@ -551,9 +551,9 @@ Partial Public NotInheritable Class GSOnePropSM
                 Next
             Case 2
                 Dim tempLooks(_lookCount + 1) As Reporting.GroupSequentialModule.LookType
-                BuildLookCopy(_lookCount + 1, 1, _looks, tempLooks)
+                CopyLooks(_lookCount + 1, 1, _looks, tempLooks)
                 Reporting.PowerBoundaryTools.ApplySpendingTablesRepeat(tempLooks, _hostPanel)
-                BuildLookCopy(_lookCount + 1, 1, tempLooks, _looks)
+                CopyLooks(_lookCount + 1, 1, tempLooks, _looks)
                 For _currentStage = 0 To _lastLook
                     ' This loop starts at 0, so the index 0 entries are copied too. Every other
                     ' design starts at look 1.
@@ -570,8 +570,8 @@ Partial Public NotInheritable Class GSOnePropSM
             Case 3
                 Dim effLooks(_lookCount + 1) As Reporting.GroupSequentialModule.LookType
                 Dim harmLooks(_lookCount + 1) As Reporting.GroupSequentialModule.LookType
-                BuildEfficacyLooks(_lookCount + 1, 2, _looks, effLooks)
-                BuildHarmLooks(_lookCount + 1, 2, _looks, harmLooks)
+                CopyLooks(_lookCount + 1, 2, _looks, effLooks)
+                CopyHarmLooks(_lookCount + 1, 2, _looks, harmLooks)
                 Reporting.PowerBoundaryTools.ApplySpendingTablesRepeat(effLooks, _hostPanel)
                 Reporting.PowerBoundaryTools.ApplySpendingTablesRepeat(harmLooks, _hostPanel)
                 For lookIndex = 0 To _lookCount + 1
@@ -623,8 +623,8 @@ Partial Public NotInheritable Class GSOnePropSM
             Case 4
                 Dim effLooks(_lookCount + 1) As Reporting.GroupSequentialModule.LookType
                 Dim futLooks(_lookCount + 1) As Reporting.GroupSequentialModule.LookType
-                BuildEfficacyLooks(_lookCount + 1, 1, _looks, effLooks)
-                BuildFutilityLooks(_lookCount + 1, 1, _looks, futLooks)
+                CopyLooks(_lookCount + 1, 1, _looks, effLooks)
+                CopyFutilityLooks(_lookCount + 1, 1, _looks, futLooks)
                 ' Design 4 never raises these counts, so the dual tables run once with every entry
                 ' at zero.
                 ReDim GroupSizes(_looks(0).NumStages)
@@ -665,8 +665,8 @@ Partial Public NotInheritable Class GSOnePropSM
             Case 5
                 Dim effLooks(_lookCount + 1) As Reporting.GroupSequentialModule.LookType
                 Dim futLooks(_lookCount + 1) As Reporting.GroupSequentialModule.LookType
-                BuildEfficacyLooks(_lookCount + 1, 2, _looks, effLooks)
-                BuildFutilityLooks(_lookCount + 1, 2, _looks, futLooks)
+                CopyLooks(_lookCount + 1, 2, _looks, effLooks)
+                CopyFutilityLooks(_lookCount + 1, 2, _looks, futLooks)
                 ReDim GroupSizes(_looks(0).NumStages)
                 For MaxIterations = 0 To _looks(0).NumStages
                     GroupSizes(MaxIterations) = 0
@@ -722,10 +722,10 @@ Partial Public NotInheritable Class GSOnePropSM
                 Dim futLooks(_lookCount + 1) As Reporting.GroupSequentialModule.LookType
                 Dim harmLooks(_lookCount + 1) As Reporting.GroupSequentialModule.LookType
                 Dim harmFutLooks(_lookCount + 1) As Reporting.GroupSequentialModule.LookType
-                BuildEfficacyLooks(_lookCount + 1, 2, _looks, effLooks)
-                BuildFutilityLooks(_lookCount + 1, 2, _looks, futLooks)
-                BuildHarmLooks(_lookCount + 1, 2, _looks, harmLooks)
-                BuildHarmFutilityLooks(_lookCount + 1, 2, _looks, harmFutLooks)
+                CopyLooks(_lookCount + 1, 2, _looks, effLooks)
+                CopyFutilityLooks(_lookCount + 1, 2, _looks, futLooks)
+                CopyHarmLooks(_lookCount + 1, 2, _looks, harmLooks)
+                CopyHarmFutilityLooks(_lookCount + 1, 2, _looks, harmFutLooks)
                 ReDim GroupSizes(_looks(0).NumStages)
                 For MaxIterations = 0 To _looks(0).NumStages
                     GroupSizes(MaxIterations) = 0
@@ -819,8 +819,8 @@ Partial Public NotInheritable Class GSOnePropSM
             Case 7
                 Dim effLooks(_lookCount + 1) As Reporting.GroupSequentialModule.LookType
                 Dim futLooks(_lookCount + 1) As Reporting.GroupSequentialModule.LookType
-                BuildEfficacyLooks(_lookCount + 1, 1, _looks, effLooks)
-                BuildFutilityLooks(_lookCount + 1, 1, _looks, futLooks)
+                CopyLooks(_lookCount + 1, 1, _looks, effLooks)
+                CopyFutilityLooks(_lookCount + 1, 1, _looks, futLooks)
                 ReDim GroupSizes(_looks(0).NumStages)
                 For MaxIterations = 0 To _looks(0).NumStages
                     GroupSizes(MaxIterations) = 0
@@ -858,8 +858,8 @@ Partial Public NotInheritable Class GSOnePropSM
             Case 8
                 Dim effLooks(_lookCount + 1) As Reporting.GroupSequentialModule.LookType
                 Dim futLooks(_lookCount + 1) As Reporting.GroupSequentialModule.LookType
-                BuildEfficacyLooks(_lookCount + 1, 2, _looks, effLooks)
-                BuildFutilityLooks(_lookCount + 1, 2, _looks, futLooks)
+                CopyLooks(_lookCount + 1, 2, _looks, effLooks)
+                CopyFutilityLooks(_lookCount + 1, 2, _looks, futLooks)
                 ReDim GroupSizes(_looks(0).NumStages)
                 For MaxIterations = 0 To _looks(0).NumStages
                     GroupSizes(MaxIterations) = 0
@@ -905,10 +905,10 @@ Partial Public NotInheritable Class GSOnePropSM
                 Dim futLooks(_lookCount + 1) As Reporting.GroupSequentialModule.LookType
                 Dim harmLooks(_lookCount + 1) As Reporting.GroupSequentialModule.LookType
                 Dim harmFutLooks(_lookCount + 1) As Reporting.GroupSequentialModule.LookType
-                BuildEfficacyLooks(_lookCount + 1, 2, _looks, effLooks)
-                BuildFutilityLooks(_lookCount + 1, 2, _looks, futLooks)
-                BuildHarmLooks(_lookCount + 1, 2, _looks, harmLooks)
-                BuildHarmFutilityLooks(_lookCount + 1, 2, _looks, harmFutLooks)
+                CopyLooks(_lookCount + 1, 2, _looks, effLooks)
+                CopyFutilityLooks(_lookCount + 1, 2, _looks, futLooks)
+                CopyHarmLooks(_lookCount + 1, 2, _looks, harmLooks)
+                CopyHarmFutilityLooks(_lookCount + 1, 2, _looks, harmFutLooks)
                 ReDim GroupSizes(_looks(0).NumStages)
                 For MaxIterations = 0 To _looks(0).NumStages
                     GroupSizes(MaxIterations) = 0

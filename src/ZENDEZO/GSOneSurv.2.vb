@@ -711,7 +711,7 @@ Partial Public NotInheritable Class GSOneSurv
             Case 3
                 EffLooks = New GroupSequentialModule.LookType(LastIndex + 1) {}
                 HarmLooks = New GroupSequentialModule.LookType(LastIndex + 1) {}
-                CopyEfficacyLooks(LastIndex + 1, 2, Looks, EffLooks)
+                CopyLooks(LastIndex + 1, 2, Looks, EffLooks)
                 CopyHarmLooks(LastIndex + 1, 2, Looks, HarmLooks)
                 PowerBoundaryTools.ApplySpendingTablesRepeat(EffLooks, _panelForm)
                 PowerBoundaryTools.ApplySpendingTablesRepeat(HarmLooks, _panelForm)
@@ -756,7 +756,7 @@ Partial Public NotInheritable Class GSOneSurv
             Case 4
                 EffLooks = New GroupSequentialModule.LookType(LastIndex + 1) {}
                 FutLooks = New GroupSequentialModule.LookType(LastIndex + 1) {}
-                CopyEfficacyLooks(LastIndex + 1, 1, Looks, EffLooks)
+                CopyLooks(LastIndex + 1, 1, Looks, EffLooks)
                 CopyFutilityLooks(LastIndex + 1, 1, Looks, FutLooks)
                 ' Every index starts at 0, so a single pass of the dual tables applies when
                 ' nothing is shifted.
@@ -798,7 +798,7 @@ Partial Public NotInheritable Class GSOneSurv
             Case 5
                 EffLooks = New GroupSequentialModule.LookType(LastIndex + 1) {}
                 FutLooks = New GroupSequentialModule.LookType(LastIndex + 1) {}
-                CopyEfficacyLooks(LastIndex + 1, 2, Looks, EffLooks)
+                CopyLooks(LastIndex + 1, 2, Looks, EffLooks)
                 CopyFutilityLooks(LastIndex + 1, 2, Looks, FutLooks)
                 _subjectIndexes = New Integer(Looks(0).NumStages) {}
                 For _iterationCount = 0 To Looks(0).NumStages
@@ -853,7 +853,7 @@ Partial Public NotInheritable Class GSOneSurv
                 FutLooks = New GroupSequentialModule.LookType(LastIndex + 1) {}
                 HarmLooks = New GroupSequentialModule.LookType(LastIndex + 1) {}
                 HarmFutLooks = New GroupSequentialModule.LookType(LastIndex + 1) {}
-                CopyEfficacyLooks(LastIndex + 1, 2, Looks, EffLooks)
+                CopyLooks(LastIndex + 1, 2, Looks, EffLooks)
                 CopyFutilityLooks(LastIndex + 1, 2, Looks, FutLooks)
                 CopyHarmLooks(LastIndex + 1, 2, Looks, HarmLooks)
                 CopyHarmFutilityLooks(LastIndex + 1, 2, Looks, HarmFutLooks)
@@ -945,7 +945,7 @@ Partial Public NotInheritable Class GSOneSurv
             Case 7
                 EffLooks = New GroupSequentialModule.LookType(LastIndex + 1) {}
                 FutLooks = New GroupSequentialModule.LookType(LastIndex + 1) {}
-                CopyEfficacyLooks(LastIndex + 1, 1, Looks, EffLooks)
+                CopyLooks(LastIndex + 1, 1, Looks, EffLooks)
                 CopyFutilityLooks(LastIndex + 1, 1, Looks, FutLooks)
                 _subjectIndexes = New Integer(Looks(0).NumStages) {}
                 For _iterationCount = 0 To Looks(0).NumStages
@@ -984,7 +984,7 @@ Partial Public NotInheritable Class GSOneSurv
             Case 8
                 EffLooks = New GroupSequentialModule.LookType(LastIndex + 1) {}
                 FutLooks = New GroupSequentialModule.LookType(LastIndex + 1) {}
-                CopyEfficacyLooks(LastIndex + 1, 2, Looks, EffLooks)
+                CopyLooks(LastIndex + 1, 2, Looks, EffLooks)
                 CopyFutilityLooks(LastIndex + 1, 2, Looks, FutLooks)
                 _subjectIndexes = New Integer(Looks(0).NumStages) {}
                 For _iterationCount = 0 To Looks(0).NumStages
@@ -1033,7 +1033,7 @@ Partial Public NotInheritable Class GSOneSurv
                 FutLooks = New GroupSequentialModule.LookType(LastIndex + 1) {}
                 HarmLooks = New GroupSequentialModule.LookType(LastIndex + 1) {}
                 HarmFutLooks = New GroupSequentialModule.LookType(LastIndex + 1) {}
-                CopyEfficacyLooks(LastIndex + 1, 2, Looks, EffLooks)
+                CopyLooks(LastIndex + 1, 2, Looks, EffLooks)
                 CopyFutilityLooks(LastIndex + 1, 2, Looks, FutLooks)
                 CopyHarmLooks(LastIndex + 1, 2, Looks, HarmLooks)
                 CopyHarmFutilityLooks(LastIndex + 1, 2, Looks, HarmFutLooks)

@@ -387,7 +387,7 @@ Partial Public NotInheritable Class GSOneSurvNI
             End If
         Next
         ' This runs after all checks, so each stage starts from the validated design settings.
-        For i = 1 To Looks(0).NumStages : Call CopyGSLook(Looks(0), Looks(i)) : Next i ' Store data from Looks(0) in each stage
+        For i = 1 To Looks(0).NumStages : Call CopyLookSettings(Looks(0), Looks(i)) : Next i ' Store data from Looks(0) in each stage
         ' ReDim without Preserve clears the lower bounds and nominal levels left by any earlier
         ' run and sizes them to NumStages.
         For CurrentStage = 0 To _tickCount ' Initialize boundary arrays

@@ -686,7 +686,7 @@ Partial Public NotInheritable Class GSOneSurvSM
             Next cnt
 
             For TJLmq = 1 To Looks(0).NumStages
-                CopyDesignToLook(Looks(0), Looks(TJLmq))
+                CopyLookSettings(Looks(0), Looks(TJLmq))
             Next TJLmq
 
             ' Bound arrays are reallocated only after CopyDesignToLook, so each look starts with
@@ -752,8 +752,8 @@ Partial Public NotInheritable Class GSOneSurvSM
                     ReDim PassLook1(NumLooks + 1)
                     ReDim PassLook2(NumLooks + 1)
 
-                    SaveLooksEfficacy(NumLooks + 1, 2.0#, Looks, PassLook1)
-                    SaveLooksHarm(NumLooks + 1, 2.0#, Looks, PassLook2)
+                    CopyLooks(NumLooks + 1, 2.0#, Looks, PassLook1)
+                    CopyHarmLooks(NumLooks + 1, 2.0#, Looks, PassLook2)
 
                     PowerBoundaryTools.ApplySpendingTablesRepeat(PassLook1, _panelForm)
                     PowerBoundaryTools.ApplySpendingTablesRepeat(PassLook2, _panelForm)
@@ -813,8 +813,8 @@ Partial Public NotInheritable Class GSOneSurvSM
                     ReDim PassLook1(NumLooks + 1)
                     ReDim PassLook2(NumLooks + 1)
 
-                    SaveLooksEfficacy(NumLooks + 1, 1.0#, Looks, PassLook1)
-                    SaveLooksFutility(NumLooks + 1, 1.0#, Looks, PassLook2)
+                    CopyLooks(NumLooks + 1, 1.0#, Looks, PassLook1)
+                    CopyFutilityLooks(NumLooks + 1, 1.0#, Looks, PassLook2)
 
                     ' One zeroed counter per stage, 0 to NumStages, before the dual spending pass.
                     ' The overlap scans below raise these counts.
@@ -862,8 +862,8 @@ Partial Public NotInheritable Class GSOneSurvSM
                     ReDim PassLook1(NumLooks + 1)
                     ReDim PassLook2(NumLooks + 1)
 
-                    SaveLooksEfficacy(NumLooks + 1, 2.0#, Looks, PassLook1)
-                    SaveLooksFutility(NumLooks + 1, 2.0#, Looks, PassLook2)
+                    CopyLooks(NumLooks + 1, 2.0#, Looks, PassLook1)
+                    CopyFutilityLooks(NumLooks + 1, 2.0#, Looks, PassLook2)
 
                     ReDim _subjectCounts(Looks(0).NumStages)
                     For _seedValue = 0 To Looks(0).NumStages
@@ -918,10 +918,10 @@ Partial Public NotInheritable Class GSOneSurvSM
                     ReDim PassLook3(NumLooks + 1)
                     ReDim PassLook4(NumLooks + 1)
 
-                    SaveLooksEfficacy(NumLooks + 1, 2.0#, Looks, PassLook1)
-                    SaveLooksFutility(NumLooks + 1, 2.0#, Looks, PassLook2)
-                    SaveLooksHarm(NumLooks + 1, 2.0#, Looks, PassLook3)
-                    SaveLooksFutilityHarm(NumLooks + 1, 2.0#, Looks, PassLook4)
+                    CopyLooks(NumLooks + 1, 2.0#, Looks, PassLook1)
+                    CopyFutilityLooks(NumLooks + 1, 2.0#, Looks, PassLook2)
+                    CopyHarmLooks(NumLooks + 1, 2.0#, Looks, PassLook3)
+                    CopyHarmFutilityLooks(NumLooks + 1, 2.0#, Looks, PassLook4)
 
                     ReDim _subjectCounts(Looks(0).NumStages)
                     For _seedValue = 0 To Looks(0).NumStages
@@ -1007,8 +1007,8 @@ Partial Public NotInheritable Class GSOneSurvSM
                     ReDim PassLook1(NumLooks + 1)
                     ReDim PassLook2(NumLooks + 1)
 
-                    SaveLooksEfficacy(NumLooks + 1, 1.0#, Looks, PassLook1)
-                    SaveLooksFutility(NumLooks + 1, 1.0#, Looks, PassLook2)
+                    CopyLooks(NumLooks + 1, 1.0#, Looks, PassLook1)
+                    CopyFutilityLooks(NumLooks + 1, 1.0#, Looks, PassLook2)
 
                     ReDim _subjectCounts(Looks(0).NumStages)
                     For _seedValue = 0 To Looks(0).NumStages
@@ -1050,8 +1050,8 @@ Partial Public NotInheritable Class GSOneSurvSM
                     ReDim PassLook1(NumLooks + 1)
                     ReDim PassLook2(NumLooks + 1)
 
-                    SaveLooksEfficacy(NumLooks + 1, 2.0#, Looks, PassLook1)
-                    SaveLooksFutility(NumLooks + 1, 2.0#, Looks, PassLook2)
+                    CopyLooks(NumLooks + 1, 2.0#, Looks, PassLook1)
+                    CopyFutilityLooks(NumLooks + 1, 2.0#, Looks, PassLook2)
 
                     ReDim _subjectCounts(Looks(0).NumStages)
                     For _seedValue = 0 To Looks(0).NumStages
@@ -1103,10 +1103,10 @@ Partial Public NotInheritable Class GSOneSurvSM
                     ReDim PassLook3(NumLooks + 1)
                     ReDim PassLook4(NumLooks + 1)
 
-                    SaveLooksEfficacy(NumLooks + 1, 2.0#, Looks, PassLook1)
-                    SaveLooksFutility(NumLooks + 1, 2.0#, Looks, PassLook2)
-                    SaveLooksHarm(NumLooks + 1, 2.0#, Looks, PassLook3)
-                    SaveLooksFutilityHarm(NumLooks + 1, 2.0#, Looks, PassLook4)
+                    CopyLooks(NumLooks + 1, 2.0#, Looks, PassLook1)
+                    CopyFutilityLooks(NumLooks + 1, 2.0#, Looks, PassLook2)
+                    CopyHarmLooks(NumLooks + 1, 2.0#, Looks, PassLook3)
+                    CopyHarmFutilityLooks(NumLooks + 1, 2.0#, Looks, PassLook4)
 
                     ReDim _subjectCounts(Looks(0).NumStages)
                     For _seedValue = 0 To Looks(0).NumStages

@@ -708,7 +708,7 @@ Namespace ZENDEZO
             ' Each stage look is prepared from the entered design in _looks(0) before the boundary
             ' arrays are sized.
             For StageCount As Integer = 1 To _looks(0).NumStages
-                Call InitDel(_looks(0), _looks(StageCount))
+                Call CopyLookSettings(_looks(0), _looks(StageCount))
             Next StageCount
 
             ' ReDim clears earlier contents, so these arrays are sized here, before any design
@@ -771,8 +771,8 @@ Namespace ZENDEZO
                     Dim BHArr(_groupCount + 1) As Reporting.GroupSequentialModule.LookType
                     ' The 2.0 passed to both setup calls matches the two sides set on _looks after
                     ' the clone below.
-                    Call SetupEfficacyLooks(_groupCount + 1, 2.0, _looks, BEArr)
-                    Call SetupHarmLooks(_groupCount + 1, 2.0, _looks, BHArr)
+                    Call CopyLooks(_groupCount + 1, 2.0, _looks, BEArr)
+                    Call CopyHarmLooks(_groupCount + 1, 2.0, _looks, BHArr)
 
                     Call Reporting.PowerBoundaryTools.ApplySpendingTablesRepeat(BEArr, _panelForm)
                     Call Reporting.PowerBoundaryTools.ApplySpendingTablesRepeat(BHArr, _panelForm)
@@ -839,8 +839,8 @@ Namespace ZENDEZO
                 Case 4
                     Dim MySubLook(_groupCount + 1) As Reporting.GroupSequentialModule.LookType
                     Dim MySubLook2(_groupCount + 1) As Reporting.GroupSequentialModule.LookType
-                    Call SetupEfficacyLooks(_groupCount + 1, 1.0, _looks, MySubLook)
-                    Call SetupFutilityLooks(_groupCount + 1, 1.0, _looks, MySubLook2)
+                    Call CopyLooks(_groupCount + 1, 1.0, _looks, MySubLook)
+                    Call CopyFutilityLooks(_groupCount + 1, 1.0, _looks, MySubLook2)
 
                     ' There is one counter per look, all starting at 0. The overlap scans in
                     ' designs 5, 6, 8 and 9 raise a look's counter on every rerun, so each look
@@ -894,8 +894,8 @@ Namespace ZENDEZO
                 Case 5
                     Dim MySubLook(_groupCount + 1) As Reporting.GroupSequentialModule.LookType
                     Dim MySubLook2(_groupCount + 1) As Reporting.GroupSequentialModule.LookType
-                    Call SetupEfficacyLooks(_groupCount + 1, 2.0, _looks, MySubLook)
-                    Call SetupFutilityLooks(_groupCount + 1, 2.0, _looks, MySubLook2)
+                    Call CopyLooks(_groupCount + 1, 2.0, _looks, MySubLook)
+                    Call CopyFutilityLooks(_groupCount + 1, 2.0, _looks, MySubLook2)
 
                     ReDim _pageIndices(_looks(0).NumStages)
                     For _decimalPlaces = 0 To _looks(0).NumStages
@@ -950,10 +950,10 @@ Namespace ZENDEZO
                     Dim MySubLook2(_groupCount + 1) As Reporting.GroupSequentialModule.LookType
                     Dim MySubLook3(_groupCount + 1) As Reporting.GroupSequentialModule.LookType
                     Dim MySubLook4(_groupCount + 1) As Reporting.GroupSequentialModule.LookType
-                    Call SetupEfficacyLooks(_groupCount + 1, 2.0, _looks, MySubLook)
-                    Call SetupFutilityLooks(_groupCount + 1, 2.0, _looks, MySubLook2)
-                    Call SetupHarmLooks(_groupCount + 1, 2.0, _looks, MySubLook3)
-                    Call SetupFutilityHarmLooks(_groupCount + 1, 2.0, _looks, MySubLook4)
+                    Call CopyLooks(_groupCount + 1, 2.0, _looks, MySubLook)
+                    Call CopyFutilityLooks(_groupCount + 1, 2.0, _looks, MySubLook2)
+                    Call CopyHarmLooks(_groupCount + 1, 2.0, _looks, MySubLook3)
+                    Call CopyHarmFutilityLooks(_groupCount + 1, 2.0, _looks, MySubLook4)
 
                     ReDim _pageIndices(_looks(0).NumStages)
                     For _decimalPlaces = 0 To _looks(0).NumStages
@@ -1055,8 +1055,8 @@ Namespace ZENDEZO
                 Case 7
                     Dim MySubLook(_groupCount + 1) As Reporting.GroupSequentialModule.LookType
                     Dim MySubLook2(_groupCount + 1) As Reporting.GroupSequentialModule.LookType
-                    Call SetupEfficacyLooks(_groupCount + 1, 1.0, _looks, MySubLook)
-                    Call SetupFutilityLooks(_groupCount + 1, 1.0, _looks, MySubLook2)
+                    Call CopyLooks(_groupCount + 1, 1.0, _looks, MySubLook)
+                    Call CopyFutilityLooks(_groupCount + 1, 1.0, _looks, MySubLook2)
 
                     ReDim _pageIndices(_looks(0).NumStages)
                     For _decimalPlaces = 0 To _looks(0).NumStages
@@ -1099,8 +1099,8 @@ Namespace ZENDEZO
                 Case 8
                     Dim MySubLook(_groupCount + 1) As Reporting.GroupSequentialModule.LookType
                     Dim MySubLook2(_groupCount + 1) As Reporting.GroupSequentialModule.LookType
-                    Call SetupEfficacyLooks(_groupCount + 1, 2.0, _looks, MySubLook)
-                    Call SetupFutilityLooks(_groupCount + 1, 2.0, _looks, MySubLook2)
+                    Call CopyLooks(_groupCount + 1, 2.0, _looks, MySubLook)
+                    Call CopyFutilityLooks(_groupCount + 1, 2.0, _looks, MySubLook2)
 
                     ReDim _pageIndices(_looks(0).NumStages)
                     For _decimalPlaces = 0 To _looks(0).NumStages
@@ -1153,10 +1153,10 @@ Namespace ZENDEZO
                     Dim MySubLook2(_groupCount + 1) As Reporting.GroupSequentialModule.LookType
                     Dim MySubLook3(_groupCount + 1) As Reporting.GroupSequentialModule.LookType
                     Dim MySubLook4(_groupCount + 1) As Reporting.GroupSequentialModule.LookType
-                    Call SetupEfficacyLooks(_groupCount + 1, 2.0, _looks, MySubLook)
-                    Call SetupFutilityLooks(_groupCount + 1, 2.0, _looks, MySubLook2)
-                    Call SetupHarmLooks(_groupCount + 1, 2.0, _looks, MySubLook3)
-                    Call SetupFutilityHarmLooks(_groupCount + 1, 2.0, _looks, MySubLook4)
+                    Call CopyLooks(_groupCount + 1, 2.0, _looks, MySubLook)
+                    Call CopyFutilityLooks(_groupCount + 1, 2.0, _looks, MySubLook2)
+                    Call CopyHarmLooks(_groupCount + 1, 2.0, _looks, MySubLook3)
+                    Call CopyHarmFutilityLooks(_groupCount + 1, 2.0, _looks, MySubLook4)
 
                     ReDim _pageIndices(_looks(0).NumStages)
                     For _decimalPlaces = 0 To _looks(0).NumStages

@@ -614,8 +614,8 @@ Partial Public NotInheritable Class GSTwoMeansSM
             Case 3
                 Dim effLooks(GroupCount + 1) As GroupSequentialModule.LookType
                 Dim harmLooks(GroupCount + 1) As GroupSequentialModule.LookType
-                SetupLooksBE(GroupCount + 1, 2, _looks, effLooks)
-                SetupLooksBH(GroupCount + 1, 2, _looks, harmLooks)
+                CopyLooks(GroupCount + 1, 2, _looks, effLooks)
+                CopyHarmLooks(GroupCount + 1, 2, _looks, harmLooks)
                 PowerBoundaryTools.ApplySpendingTablesRepeat(effLooks, PlotPanel)
                 PowerBoundaryTools.ApplySpendingTablesRepeat(harmLooks, PlotPanel)
                 ' Clone replaces the whole look, so the held direction, alpha and beta are put
@@ -663,8 +663,8 @@ Partial Public NotInheritable Class GSTwoMeansSM
             Case 4
                 Dim effLooks(GroupCount + 1) As GroupSequentialModule.LookType
                 Dim futLooks(GroupCount + 1) As GroupSequentialModule.LookType
-                SetupLooksBE(GroupCount + 1, 1, _looks, effLooks)
-                SetupLooksBFE(GroupCount + 1, 1, _looks, futLooks)
+                CopyLooks(GroupCount + 1, 1, _looks, effLooks)
+                CopyFutilityLooks(GroupCount + 1, 1, _looks, futLooks)
                 ' One counter per look, all starting at 0. The dual routine receives the whole
                 ' array on every call.
                 ReDim _groupIndexes(_looks(0).NumStages)
@@ -706,8 +706,8 @@ Partial Public NotInheritable Class GSTwoMeansSM
             Case 5
                 Dim effLooks(GroupCount + 1) As GroupSequentialModule.LookType
                 Dim futLooks(GroupCount + 1) As GroupSequentialModule.LookType
-                SetupLooksBE(GroupCount + 1, 2, _looks, effLooks)
-                SetupLooksBFE(GroupCount + 1, 2, _looks, futLooks)
+                CopyLooks(GroupCount + 1, 2, _looks, effLooks)
+                CopyFutilityLooks(GroupCount + 1, 2, _looks, futLooks)
                 ReDim _groupIndexes(_looks(0).NumStages)
                 For _replicateCount = 0 To _looks(0).NumStages
                     _groupIndexes(_replicateCount) = 0
@@ -760,10 +760,10 @@ Partial Public NotInheritable Class GSTwoMeansSM
                 Dim futLooks(GroupCount + 1) As GroupSequentialModule.LookType
                 Dim harmLooks(GroupCount + 1) As GroupSequentialModule.LookType
                 Dim futHarmLooks(GroupCount + 1) As GroupSequentialModule.LookType
-                SetupLooksBE(GroupCount + 1, 2, _looks, effLooks)
-                SetupLooksBFE(GroupCount + 1, 2, _looks, futLooks)
-                SetupLooksBH(GroupCount + 1, 2, _looks, harmLooks)
-                SetupLooksBFH(GroupCount + 1, 2, _looks, futHarmLooks)
+                CopyLooks(GroupCount + 1, 2, _looks, effLooks)
+                CopyFutilityLooks(GroupCount + 1, 2, _looks, futLooks)
+                CopyHarmLooks(GroupCount + 1, 2, _looks, harmLooks)
+                CopyHarmFutilityLooks(GroupCount + 1, 2, _looks, futHarmLooks)
                 ReDim _groupIndexes(_looks(0).NumStages)
                 For _replicateCount = 0 To _looks(0).NumStages
                     _groupIndexes(_replicateCount) = 0
@@ -852,8 +852,8 @@ Partial Public NotInheritable Class GSTwoMeansSM
             Case 7
                 Dim effLooks(GroupCount + 1) As GroupSequentialModule.LookType
                 Dim futLooks(GroupCount + 1) As GroupSequentialModule.LookType
-                SetupLooksBE(GroupCount + 1, 1, _looks, effLooks)
-                SetupLooksBFE(GroupCount + 1, 1, _looks, futLooks)
+                CopyLooks(GroupCount + 1, 1, _looks, effLooks)
+                CopyFutilityLooks(GroupCount + 1, 1, _looks, futLooks)
                 ReDim _groupIndexes(_looks(0).NumStages)
                 For _replicateCount = 0 To _looks(0).NumStages
                     _groupIndexes(_replicateCount) = 0
@@ -892,8 +892,8 @@ Partial Public NotInheritable Class GSTwoMeansSM
             Case 8
                 Dim effLooks(GroupCount + 1) As GroupSequentialModule.LookType
                 Dim futLooks(GroupCount + 1) As GroupSequentialModule.LookType
-                SetupLooksBE(GroupCount + 1, 2, _looks, effLooks)
-                SetupLooksBFE(GroupCount + 1, 2, _looks, futLooks)
+                CopyLooks(GroupCount + 1, 2, _looks, effLooks)
+                CopyFutilityLooks(GroupCount + 1, 2, _looks, futLooks)
                 ReDim _groupIndexes(_looks(0).NumStages)
                 For _replicateCount = 0 To _looks(0).NumStages
                     _groupIndexes(_replicateCount) = 0
@@ -940,10 +940,10 @@ Partial Public NotInheritable Class GSTwoMeansSM
                 Dim futLooks(GroupCount + 1) As GroupSequentialModule.LookType
                 Dim harmLooks(GroupCount + 1) As GroupSequentialModule.LookType
                 Dim futHarmLooks(GroupCount + 1) As GroupSequentialModule.LookType
-                SetupLooksBE(GroupCount + 1, 2, _looks, effLooks)
-                SetupLooksBFE(GroupCount + 1, 2, _looks, futLooks)
-                SetupLooksBH(GroupCount + 1, 2, _looks, harmLooks)
-                SetupLooksBFH(GroupCount + 1, 2, _looks, futHarmLooks)
+                CopyLooks(GroupCount + 1, 2, _looks, effLooks)
+                CopyFutilityLooks(GroupCount + 1, 2, _looks, futLooks)
+                CopyHarmLooks(GroupCount + 1, 2, _looks, harmLooks)
+                CopyHarmFutilityLooks(GroupCount + 1, 2, _looks, futHarmLooks)
                 ReDim _groupIndexes(_looks(0).NumStages)
                 For _replicateCount = 0 To _looks(0).NumStages
                     _groupIndexes(_replicateCount) = 0

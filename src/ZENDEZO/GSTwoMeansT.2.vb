@@ -580,7 +580,7 @@ Partial Public NotInheritable Class GSTwoMeansT
         Next k
 
         For k As Integer = 1 To _looks(0).NumStages
-            GSTwoMeansTFillOne(_looks(0), _looks(k))
+            CopyLookSettings(_looks(0), _looks(k))
         Next k
 
         ' Resizing clears any earlier contents of these arrays for looks 0 to _dimension before
@@ -641,8 +641,8 @@ Partial Public NotInheritable Class GSTwoMeansT
             Case 3
                 Dim beLooks(MaxStageIndex + 1) As GroupSequentialModule.LookType
                 Dim bhLooks(MaxStageIndex + 1) As GroupSequentialModule.LookType
-                CopyLooksForBE(MaxStageIndex + 1, 2.0#, _looks, beLooks)
-                CopyLooksForBH(MaxStageIndex + 1, 2.0#, _looks, bhLooks)
+                CopyLooks(MaxStageIndex + 1, 2.0#, _looks, beLooks)
+                CopyHarmLooks(MaxStageIndex + 1, 2.0#, _looks, bhLooks)
                 PowerBoundaryTools.ApplySpendingTablesRepeat(beLooks, _panelForm)
                 PowerBoundaryTools.ApplySpendingTablesRepeat(bhLooks, _panelForm)
                 ' The result comes from the BE copy. AlternativeHypo, TestAlpha and TestBeta are
@@ -697,8 +697,8 @@ Partial Public NotInheritable Class GSTwoMeansT
             Case 4
                 Dim beLooks(MaxStageIndex + 1) As GroupSequentialModule.LookType
                 Dim bfeLooks(MaxStageIndex + 1) As GroupSequentialModule.LookType
-                CopyLooksForBE(MaxStageIndex + 1, 1.0#, _looks, beLooks)
-                CopyLooksForBFE(MaxStageIndex + 1, 1.0#, _looks, bfeLooks)
+                CopyLooks(MaxStageIndex + 1, 1.0#, _looks, beLooks)
+                CopyFutilityLooks(MaxStageIndex + 1, 1.0#, _looks, bfeLooks)
                 ReDim _groupIndices(_looks(0).NumStages)
                 ' Every look's counter starts at zero; only the overlap scans in designs 5, 6, 8
                 ' and 9 raise it.
@@ -740,8 +740,8 @@ Partial Public NotInheritable Class GSTwoMeansT
             Case 5
                 Dim beLooks(MaxStageIndex + 1) As GroupSequentialModule.LookType
                 Dim bfeLooks(MaxStageIndex + 1) As GroupSequentialModule.LookType
-                CopyLooksForBE(MaxStageIndex + 1, 2.0#, _looks, beLooks)
-                CopyLooksForBFE(MaxStageIndex + 1, 2.0#, _looks, bfeLooks)
+                CopyLooks(MaxStageIndex + 1, 2.0#, _looks, beLooks)
+                CopyFutilityLooks(MaxStageIndex + 1, 2.0#, _looks, bfeLooks)
                 ReDim _groupIndices(_looks(0).NumStages)
                 For _minimumSample = 0 To _looks(0).NumStages
                     _groupIndices(_minimumSample) = 0
@@ -795,10 +795,10 @@ Partial Public NotInheritable Class GSTwoMeansT
                 Dim bfeLooks(MaxStageIndex + 1) As GroupSequentialModule.LookType
                 Dim bhLooks(MaxStageIndex + 1) As GroupSequentialModule.LookType
                 Dim bfhLooks(MaxStageIndex + 1) As GroupSequentialModule.LookType
-                CopyLooksForBE(MaxStageIndex + 1, 2.0#, _looks, beLooks)
-                CopyLooksForBFE(MaxStageIndex + 1, 2.0#, _looks, bfeLooks)
-                CopyLooksForBH(MaxStageIndex + 1, 2.0#, _looks, bhLooks)
-                CopyLooksForBFH(MaxStageIndex + 1, 2.0#, _looks, bfhLooks)
+                CopyLooks(MaxStageIndex + 1, 2.0#, _looks, beLooks)
+                CopyFutilityLooks(MaxStageIndex + 1, 2.0#, _looks, bfeLooks)
+                CopyHarmLooks(MaxStageIndex + 1, 2.0#, _looks, bhLooks)
+                CopyHarmFutilityLooks(MaxStageIndex + 1, 2.0#, _looks, bfhLooks)
                 ReDim _groupIndices(_looks(0).NumStages)
                 For _minimumSample = 0 To _looks(0).NumStages
                     _groupIndices(_minimumSample) = 0
@@ -883,8 +883,8 @@ Partial Public NotInheritable Class GSTwoMeansT
             Case 7
                 Dim beLooks(MaxStageIndex + 1) As GroupSequentialModule.LookType
                 Dim bfeLooks(MaxStageIndex + 1) As GroupSequentialModule.LookType
-                CopyLooksForBE(MaxStageIndex + 1, 1.0#, _looks, beLooks)
-                CopyLooksForBFE(MaxStageIndex + 1, 1.0#, _looks, bfeLooks)
+                CopyLooks(MaxStageIndex + 1, 1.0#, _looks, beLooks)
+                CopyFutilityLooks(MaxStageIndex + 1, 1.0#, _looks, bfeLooks)
                 ReDim _groupIndices(_looks(0).NumStages)
                 For _minimumSample = 0 To _looks(0).NumStages
                     _groupIndices(_minimumSample) = 0
@@ -923,8 +923,8 @@ Partial Public NotInheritable Class GSTwoMeansT
             Case 8
                 Dim beLooks(MaxStageIndex + 1) As GroupSequentialModule.LookType
                 Dim bfeLooks(MaxStageIndex + 1) As GroupSequentialModule.LookType
-                CopyLooksForBE(MaxStageIndex + 1, 2.0#, _looks, beLooks)
-                CopyLooksForBFE(MaxStageIndex + 1, 2.0#, _looks, bfeLooks)
+                CopyLooks(MaxStageIndex + 1, 2.0#, _looks, beLooks)
+                CopyFutilityLooks(MaxStageIndex + 1, 2.0#, _looks, bfeLooks)
                 ReDim _groupIndices(_looks(0).NumStages)
                 For _minimumSample = 0 To _looks(0).NumStages
                     _groupIndices(_minimumSample) = 0
@@ -971,10 +971,10 @@ Partial Public NotInheritable Class GSTwoMeansT
                 Dim bfeLooks(MaxStageIndex + 1) As GroupSequentialModule.LookType
                 Dim bhLooks(MaxStageIndex + 1) As GroupSequentialModule.LookType
                 Dim bfhLooks(MaxStageIndex + 1) As GroupSequentialModule.LookType
-                CopyLooksForBE(MaxStageIndex + 1, 2.0#, _looks, beLooks)
-                CopyLooksForBFE(MaxStageIndex + 1, 2.0#, _looks, bfeLooks)
-                CopyLooksForBH(MaxStageIndex + 1, 2.0#, _looks, bhLooks)
-                CopyLooksForBFH(MaxStageIndex + 1, 2.0#, _looks, bfhLooks)
+                CopyLooks(MaxStageIndex + 1, 2.0#, _looks, beLooks)
+                CopyFutilityLooks(MaxStageIndex + 1, 2.0#, _looks, bfeLooks)
+                CopyHarmLooks(MaxStageIndex + 1, 2.0#, _looks, bhLooks)
+                CopyHarmFutilityLooks(MaxStageIndex + 1, 2.0#, _looks, bfhLooks)
                 ReDim _groupIndices(_looks(0).NumStages)
                 For _minimumSample = 0 To _looks(0).NumStages
                     _groupIndices(_minimumSample) = 0

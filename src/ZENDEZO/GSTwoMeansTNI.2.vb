@@ -552,9 +552,9 @@ Namespace ZENDEZO
 				Select Case _looks(0).GSDesign
 					Case 1
 						Dim EffLooks(StageCount + 1) As GroupSequentialModule.LookType
-						CopyLookArrays(StageCount + 1, 1.0#, _looks, EffLooks)
+						CopyLooks(StageCount + 1, 1.0#, _looks, EffLooks)
 						PowerBoundaryTools.ApplySpendingTablesRepeat(EffLooks, _outputPanel)
-						CopyLookArrays(StageCount + 1, 1.0#, EffLooks, _looks)
+						CopyLooks(StageCount + 1, 1.0#, EffLooks, _looks)
 						For _currentStage = 0 To FifthIndex
 							For Stg As Integer = 1 To _looks(_currentStage).NumStages
 								_looks(_currentStage).BE.LoBndZ(Stg) = _looks(_currentStage).Del(1).EffBndLow(Stg)
@@ -565,9 +565,9 @@ Namespace ZENDEZO
 
 					Case 2
 						Dim EffLooks(StageCount + 1) As GroupSequentialModule.LookType
-						CopyLookArrays(StageCount + 1, 1.0#, _looks, EffLooks)
+						CopyLooks(StageCount + 1, 1.0#, _looks, EffLooks)
 						PowerBoundaryTools.ApplySpendingTablesRepeat(EffLooks, _outputPanel)
-						CopyLookArrays(StageCount + 1, 1.0#, EffLooks, _looks)
+						CopyLooks(StageCount + 1, 1.0#, EffLooks, _looks)
 						For _currentStage = 0 To FifthIndex
 							' Unlike the other designs, this loop starts at stage 0, so index 0 of
 							' each bound array is also written.
@@ -589,8 +589,8 @@ Namespace ZENDEZO
 						Dim HarmLooks(StageCount + 1) As GroupSequentialModule.LookType
 						' The efficacy and harm halves are each set up at a factor of 2.0, and
 						' each gets its own run of the spending tables.
-						SetupEfficacyLooks(StageCount + 1, 2.0#, _looks, EffLooks)
-						SetupHarmLooks(StageCount + 1, 2.0#, _looks, HarmLooks)
+						CopyLooks(StageCount + 1, 2.0#, _looks, EffLooks)
+						CopyHarmLooks(StageCount + 1, 2.0#, _looks, HarmLooks)
 						PowerBoundaryTools.ApplySpendingTablesRepeat(EffLooks, _outputPanel)
 						PowerBoundaryTools.ApplySpendingTablesRepeat(HarmLooks, _outputPanel)
 						' Each working look is cloned back into _looks. The user's hypothesis,
@@ -638,8 +638,8 @@ Namespace ZENDEZO
 					Case 4
 						Dim EffLooks(StageCount + 1) As GroupSequentialModule.LookType
 						Dim FutLooks(StageCount + 1) As GroupSequentialModule.LookType
-						SetupEfficacyLooks(StageCount + 1, 1.0#, _looks, EffLooks)
-						SetupFutilityLooks(StageCount + 1, 1.0#, _looks, FutLooks)
+						CopyLooks(StageCount + 1, 1.0#, _looks, EffLooks)
+						CopyFutilityLooks(StageCount + 1, 1.0#, _looks, FutLooks)
 						' Every look's adjustment count starts at zero, and only the overlap scan
 						' increments it.
 						ReDim GroupSizes(_looks(0).NumStages)
@@ -685,8 +685,8 @@ Namespace ZENDEZO
 					Case 5
 						Dim EffLooks(StageCount + 1) As GroupSequentialModule.LookType
 						Dim FutLooks(StageCount + 1) As GroupSequentialModule.LookType
-						SetupEfficacyLooks(StageCount + 1, 2.0#, _looks, EffLooks)
-						SetupFutilityLooks(StageCount + 1, 2.0#, _looks, FutLooks)
+						CopyLooks(StageCount + 1, 2.0#, _looks, EffLooks)
+						CopyFutilityLooks(StageCount + 1, 2.0#, _looks, FutLooks)
 						ReDim GroupSizes(_looks(0).NumStages)
 						For Iterations = 0 To _looks(0).NumStages
 							GroupSizes(Iterations) = 0
@@ -742,10 +742,10 @@ Namespace ZENDEZO
 						Dim FutLooks(StageCount + 1) As GroupSequentialModule.LookType
 						Dim HarmLooks(StageCount + 1) As GroupSequentialModule.LookType
 						Dim HarmFutLooks(StageCount + 1) As GroupSequentialModule.LookType
-						SetupEfficacyLooks(StageCount + 1, 2.0#, _looks, EffLooks)
-						SetupFutilityLooks(StageCount + 1, 2.0#, _looks, FutLooks)
-						SetupHarmLooks(StageCount + 1, 2.0#, _looks, HarmLooks)
-						SetupHarmFutilityLooks(StageCount + 1, 2.0#, _looks, HarmFutLooks)
+						CopyLooks(StageCount + 1, 2.0#, _looks, EffLooks)
+						CopyFutilityLooks(StageCount + 1, 2.0#, _looks, FutLooks)
+						CopyHarmLooks(StageCount + 1, 2.0#, _looks, HarmLooks)
+						CopyHarmFutilityLooks(StageCount + 1, 2.0#, _looks, HarmFutLooks)
 						ReDim GroupSizes(_looks(0).NumStages)
 						For Iterations = 0 To _looks(0).NumStages
 							GroupSizes(Iterations) = 0
@@ -836,8 +836,8 @@ Namespace ZENDEZO
 					Case 7
 						Dim EffLooks(StageCount + 1) As GroupSequentialModule.LookType
 						Dim FutLooks(StageCount + 1) As GroupSequentialModule.LookType
-						SetupEfficacyLooks(StageCount + 1, 1.0#, _looks, EffLooks)
-						SetupFutilityLooks(StageCount + 1, 1.0#, _looks, FutLooks)
+						CopyLooks(StageCount + 1, 1.0#, _looks, EffLooks)
+						CopyFutilityLooks(StageCount + 1, 1.0#, _looks, FutLooks)
 						ReDim GroupSizes(_looks(0).NumStages)
 						For Iterations = 0 To _looks(0).NumStages
 							GroupSizes(Iterations) = 0
@@ -876,8 +876,8 @@ Namespace ZENDEZO
 					Case 8
 						Dim EffLooks(StageCount + 1) As GroupSequentialModule.LookType
 						Dim FutLooks(StageCount + 1) As GroupSequentialModule.LookType
-						SetupEfficacyLooks(StageCount + 1, 2.0#, _looks, EffLooks)
-						SetupFutilityLooks(StageCount + 1, 2.0#, _looks, FutLooks)
+						CopyLooks(StageCount + 1, 2.0#, _looks, EffLooks)
+						CopyFutilityLooks(StageCount + 1, 2.0#, _looks, FutLooks)
 						ReDim GroupSizes(_looks(0).NumStages)
 						For Iterations = 0 To _looks(0).NumStages
 							GroupSizes(Iterations) = 0
@@ -924,10 +924,10 @@ Namespace ZENDEZO
 						Dim FutLooks(StageCount + 1) As GroupSequentialModule.LookType
 						Dim HarmLooks(StageCount + 1) As GroupSequentialModule.LookType
 						Dim HarmFutLooks(StageCount + 1) As GroupSequentialModule.LookType
-						SetupEfficacyLooks(StageCount + 1, 2.0#, _looks, EffLooks)
-						SetupFutilityLooks(StageCount + 1, 2.0#, _looks, FutLooks)
-						SetupHarmLooks(StageCount + 1, 2.0#, _looks, HarmLooks)
-						SetupHarmFutilityLooks(StageCount + 1, 2.0#, _looks, HarmFutLooks)
+						CopyLooks(StageCount + 1, 2.0#, _looks, EffLooks)
+						CopyFutilityLooks(StageCount + 1, 2.0#, _looks, FutLooks)
+						CopyHarmLooks(StageCount + 1, 2.0#, _looks, HarmLooks)
+						CopyHarmFutilityLooks(StageCount + 1, 2.0#, _looks, HarmFutLooks)
 						ReDim GroupSizes(_looks(0).NumStages)
 						For Iterations = 0 To _looks(0).NumStages
 							GroupSizes(Iterations) = 0

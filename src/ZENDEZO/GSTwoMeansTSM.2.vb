@@ -481,7 +481,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
       Next
       ' Each stage record starts as a copy of the design held in look 0.
       For stage As Integer = 1 To _looks(0).NumStages
-         CopyStageDesign(_looks(0), _looks(stage))
+         CopyLookSettings(_looks(0), _looks(stage))
       Next
       ' ReDim gives each look new zeroed arrays from 0 to NumStages, so this step runs after the
       ' copy above and before any bound is filled.
@@ -537,7 +537,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
          Case 3
             Dim efficacyLooks(_groupCount + 1) As GroupSequentialModule.LookType
             Dim harmLooks(_groupCount + 1) As GroupSequentialModule.LookType
-            CopyEfficacyLooks(_groupCount + 1, 2.0, _looks, efficacyLooks)
+            CopyLooks(_groupCount + 1, 2.0, _looks, efficacyLooks)
             CopyHarmLooks(_groupCount + 1, 2.0, _looks, harmLooks)
             PowerBoundaryTools.ApplySpendingTablesRepeat(efficacyLooks, Panel)
             PowerBoundaryTools.ApplySpendingTablesRepeat(harmLooks, Panel)
@@ -591,7 +591,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
          Case 4
             Dim efficacyLooks(_groupCount + 1) As GroupSequentialModule.LookType
             Dim futilityLooks(_groupCount + 1) As GroupSequentialModule.LookType
-            CopyEfficacyLooks(_groupCount + 1, 1.0, _looks, efficacyLooks)
+            CopyLooks(_groupCount + 1, 1.0, _looks, efficacyLooks)
             CopyFutilityLooks(_groupCount + 1, 1.0, _looks, futilityLooks)
             ' _selectedRows starts at zero for every look before the dual tables are applied.
             ReDim _selectedRows(_looks(0).NumStages)
@@ -634,7 +634,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
          Case 5
             Dim efficacyLooks(_groupCount + 1) As GroupSequentialModule.LookType
             Dim futilityLooks(_groupCount + 1) As GroupSequentialModule.LookType
-            CopyEfficacyLooks(_groupCount + 1, 2.0, _looks, efficacyLooks)
+            CopyLooks(_groupCount + 1, 2.0, _looks, efficacyLooks)
             CopyFutilityLooks(_groupCount + 1, 2.0, _looks, futilityLooks)
             ReDim _selectedRows(_looks(0).NumStages)
             For _iterationCount = 0 To _looks(0).NumStages
@@ -689,10 +689,10 @@ Partial Public NotInheritable Class GSTwoMeansTSM
             Dim futilityLooks(_groupCount + 1) As GroupSequentialModule.LookType
             Dim harmLooks(_groupCount + 1) As GroupSequentialModule.LookType
             Dim futilityHarmLooks(_groupCount + 1) As GroupSequentialModule.LookType
-            CopyEfficacyLooks(_groupCount + 1, 2.0, _looks, efficacyLooks)
+            CopyLooks(_groupCount + 1, 2.0, _looks, efficacyLooks)
             CopyFutilityLooks(_groupCount + 1, 2.0, _looks, futilityLooks)
             CopyHarmLooks(_groupCount + 1, 2.0, _looks, harmLooks)
-            CopyFutilityHarmLooks(_groupCount + 1, 2.0, _looks, futilityHarmLooks)
+            CopyHarmFutilityLooks(_groupCount + 1, 2.0, _looks, futilityHarmLooks)
             ReDim _selectedRows(_looks(0).NumStages)
             For _iterationCount = 0 To _looks(0).NumStages
                _selectedRows(_iterationCount) = 0
@@ -780,7 +780,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
          Case 7
             Dim efficacyLooks(_groupCount + 1) As GroupSequentialModule.LookType
             Dim futilityLooks(_groupCount + 1) As GroupSequentialModule.LookType
-            CopyEfficacyLooks(_groupCount + 1, 1.0, _looks, efficacyLooks)
+            CopyLooks(_groupCount + 1, 1.0, _looks, efficacyLooks)
             CopyFutilityLooks(_groupCount + 1, 1.0, _looks, futilityLooks)
             ReDim _selectedRows(_looks(0).NumStages)
             For _iterationCount = 0 To _looks(0).NumStages
@@ -819,7 +819,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
          Case 8
             Dim efficacyLooks(_groupCount + 1) As GroupSequentialModule.LookType
             Dim futilityLooks(_groupCount + 1) As GroupSequentialModule.LookType
-            CopyEfficacyLooks(_groupCount + 1, 2.0, _looks, efficacyLooks)
+            CopyLooks(_groupCount + 1, 2.0, _looks, efficacyLooks)
             CopyFutilityLooks(_groupCount + 1, 2.0, _looks, futilityLooks)
             ReDim _selectedRows(_looks(0).NumStages)
             For _iterationCount = 0 To _looks(0).NumStages
@@ -867,10 +867,10 @@ Partial Public NotInheritable Class GSTwoMeansTSM
             Dim futilityLooks(_groupCount + 1) As GroupSequentialModule.LookType
             Dim harmLooks(_groupCount + 1) As GroupSequentialModule.LookType
             Dim futilityHarmLooks(_groupCount + 1) As GroupSequentialModule.LookType
-            CopyEfficacyLooks(_groupCount + 1, 2.0, _looks, efficacyLooks)
+            CopyLooks(_groupCount + 1, 2.0, _looks, efficacyLooks)
             CopyFutilityLooks(_groupCount + 1, 2.0, _looks, futilityLooks)
             CopyHarmLooks(_groupCount + 1, 2.0, _looks, harmLooks)
-            CopyFutilityHarmLooks(_groupCount + 1, 2.0, _looks, futilityHarmLooks)
+            CopyHarmFutilityLooks(_groupCount + 1, 2.0, _looks, futilityHarmLooks)
             ReDim _selectedRows(_looks(0).NumStages)
             For _iterationCount = 0 To _looks(0).NumStages
                _selectedRows(_iterationCount) = 0

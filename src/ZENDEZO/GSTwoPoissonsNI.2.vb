@@ -634,8 +634,8 @@ Namespace ZENDEZO
                 Case 3
                     ReDim LooksE(MaxStage + 1)
                     ReDim LooksH(MaxStage + 1)
-                    CopyLooksBE(MaxStage + 1, 2, _looks, LooksE)
-                    CopyLooksBH(MaxStage + 1, 2, _looks, LooksH)
+                    CopyLooks(MaxStage + 1, 2, _looks, LooksE)
+                    CopyHarmLooks(MaxStage + 1, 2, _looks, LooksH)
                     PowerBoundaryTools.ApplySpendingTablesRepeat(LooksE, PanelForm)
                     PowerBoundaryTools.ApplySpendingTablesRepeat(LooksH, PanelForm)
                     For lk = 0 To MaxStage + 1
@@ -688,8 +688,8 @@ Namespace ZENDEZO
                 Case 4
                     ReDim LooksE(MaxStage + 1)
                     ReDim LooksFE(MaxStage + 1)
-                    CopyLooksBE(MaxStage + 1, 1, _looks, LooksE)
-                    CopyLooksBFE(MaxStage + 1, 1, _looks, LooksFE)
+                    CopyLooks(MaxStage + 1, 1, _looks, LooksE)
+                    CopyFutilityLooks(MaxStage + 1, 1, _looks, LooksFE)
                     ' One adjustment counter per look, all at zero before the first table
                     ' computation.
                     ReDim SubjectIndices(_looks(0).NumStages)
@@ -736,8 +736,8 @@ Namespace ZENDEZO
                 Case 5
                     ReDim LooksE(MaxStage + 1)
                     ReDim LooksFE(MaxStage + 1)
-                    CopyLooksBE(MaxStage + 1, 2, _looks, LooksE)
-                    CopyLooksBFE(MaxStage + 1, 2, _looks, LooksFE)
+                    CopyLooks(MaxStage + 1, 2, _looks, LooksE)
+                    CopyFutilityLooks(MaxStage + 1, 2, _looks, LooksFE)
                     ReDim SubjectIndices(_looks(0).NumStages)
                     For RunCount = 0 To _looks(0).NumStages
                         SubjectIndices(RunCount) = 0
@@ -797,10 +797,10 @@ Namespace ZENDEZO
                     ReDim LooksFE(MaxStage + 1)
                     ReDim LooksH(MaxStage + 1)
                     ReDim LooksFH(MaxStage + 1)
-                    CopyLooksBE(MaxStage + 1, 2, _looks, LooksE)
-                    CopyLooksBFE(MaxStage + 1, 2, _looks, LooksFE)
-                    CopyLooksBH(MaxStage + 1, 2, _looks, LooksH)
-                    CopyLooksBFH(MaxStage + 1, 2, _looks, LooksFH)
+                    CopyLooks(MaxStage + 1, 2, _looks, LooksE)
+                    CopyFutilityLooks(MaxStage + 1, 2, _looks, LooksFE)
+                    CopyHarmLooks(MaxStage + 1, 2, _looks, LooksH)
+                    CopyHarmFutilityLooks(MaxStage + 1, 2, _looks, LooksFH)
                     ReDim SubjectIndices(_looks(0).NumStages)
                     For RunCount = 0 To _looks(0).NumStages
                         SubjectIndices(RunCount) = 0
@@ -899,8 +899,8 @@ Namespace ZENDEZO
                 Case 7
                     ReDim LooksE(MaxStage + 1)
                     ReDim LooksFE(MaxStage + 1)
-                    CopyLooksBE(MaxStage + 1, 1, _looks, LooksE)
-                    CopyLooksBFE(MaxStage + 1, 1, _looks, LooksFE)
+                    CopyLooks(MaxStage + 1, 1, _looks, LooksE)
+                    CopyFutilityLooks(MaxStage + 1, 1, _looks, LooksFE)
                     ReDim SubjectIndices(_looks(0).NumStages)
                     For RunCount = 0 To _looks(0).NumStages
                         SubjectIndices(RunCount) = 0
@@ -941,8 +941,8 @@ Namespace ZENDEZO
                 Case 8
                     ReDim LooksE(MaxStage + 1)
                     ReDim LooksFE(MaxStage + 1)
-                    CopyLooksBE(MaxStage + 1, 2, _looks, LooksE)
-                    CopyLooksBFE(MaxStage + 1, 2, _looks, LooksFE)
+                    CopyLooks(MaxStage + 1, 2, _looks, LooksE)
+                    CopyFutilityLooks(MaxStage + 1, 2, _looks, LooksFE)
                     ReDim SubjectIndices(_looks(0).NumStages)
                     For RunCount = 0 To _looks(0).NumStages
                         SubjectIndices(RunCount) = 0
@@ -996,10 +996,10 @@ Namespace ZENDEZO
                     ReDim LooksFE(MaxStage + 1)
                     ReDim LooksH(MaxStage + 1)
                     ReDim LooksFH(MaxStage + 1)
-                    CopyLooksBE(MaxStage + 1, 2, _looks, LooksE)
-                    CopyLooksBFE(MaxStage + 1, 2, _looks, LooksFE)
-                    CopyLooksBH(MaxStage + 1, 2, _looks, LooksH)
-                    CopyLooksBFH(MaxStage + 1, 2, _looks, LooksFH)
+                    CopyLooks(MaxStage + 1, 2, _looks, LooksE)
+                    CopyFutilityLooks(MaxStage + 1, 2, _looks, LooksFE)
+                    CopyHarmLooks(MaxStage + 1, 2, _looks, LooksH)
+                    CopyHarmFutilityLooks(MaxStage + 1, 2, _looks, LooksFH)
                     ReDim SubjectIndices(_looks(0).NumStages)
                     For RunCount = 0 To _looks(0).NumStages
                         SubjectIndices(RunCount) = 0

@@ -650,8 +650,8 @@ Namespace ZENDEZO
                 Case 3
                     ReDim LookV1(Size + 1)
                     ReDim LookV2(Size + 1)
-                    Call CopyLooksBE(Size + 1, 2, _looks, LookV1)
-                    Call CopyLooksBH(Size + 1, 2, _looks, LookV2)
+                    Call CopyLooks(Size + 1, 2, _looks, LookV1)
+                    Call CopyHarmLooks(Size + 1, 2, _looks, LookV2)
                     Call PowerBoundaryTools.ApplySpendingTablesRepeat(LookV1, PanelForm)
                     Call PowerBoundaryTools.ApplySpendingTablesRepeat(LookV2, PanelForm)
 
@@ -705,8 +705,8 @@ Namespace ZENDEZO
                 Case 4
                     ReDim LookV1(Size + 1)
                     ReDim LookV2(Size + 1)
-                    Call CopyLooksBE(Size + 1, 1, _looks, LookV1)
-                    Call CopyLooksBFE(Size + 1, 1, _looks, LookV2)
+                    Call CopyLooks(Size + 1, 1, _looks, LookV1)
+                    Call CopyFutilityLooks(Size + 1, 1, _looks, LookV2)
 
                     ' _sampleSizes runs from 0 to NumStages and must start at zero because the
                     ' dual tables read it.
@@ -753,8 +753,8 @@ Namespace ZENDEZO
                 Case 5
                     ReDim LookV1(Size + 1)
                     ReDim LookV2(Size + 1)
-                    Call CopyLooksBE(Size + 1, 2, _looks, LookV1)
-                    Call CopyLooksBFE(Size + 1, 2, _looks, LookV2)
+                    Call CopyLooks(Size + 1, 2, _looks, LookV1)
+                    Call CopyFutilityLooks(Size + 1, 2, _looks, LookV2)
 
                     ReDim _sampleSizes(_looks(0).NumStages)
                     For _iterationCount = 0 To _looks(0).NumStages
@@ -812,10 +812,10 @@ Namespace ZENDEZO
                     ReDim LookV2(Size + 1)
                     ReDim LookV3(Size + 1)
                     ReDim LookV4(Size + 1)
-                    Call CopyLooksBE(Size + 1, 2, _looks, LookV1)
-                    Call CopyLooksBFE(Size + 1, 2, _looks, LookV2)
-                    Call CopyLooksBH(Size + 1, 2, _looks, LookV3)
-                    Call CopyLooksBFH(Size + 1, 2, _looks, LookV4)
+                    Call CopyLooks(Size + 1, 2, _looks, LookV1)
+                    Call CopyFutilityLooks(Size + 1, 2, _looks, LookV2)
+                    Call CopyHarmLooks(Size + 1, 2, _looks, LookV3)
+                    Call CopyHarmFutilityLooks(Size + 1, 2, _looks, LookV4)
 
                     ReDim _sampleSizes(_looks(0).NumStages)
                     For _iterationCount = 0 To _looks(0).NumStages
@@ -905,8 +905,8 @@ Namespace ZENDEZO
                 Case 7
                     ReDim LookV1(Size + 1)
                     ReDim LookV2(Size + 1)
-                    Call CopyLooksBE(Size + 1, 1, _looks, LookV1)
-                    Call CopyLooksBFE(Size + 1, 1, _looks, LookV2)
+                    Call CopyLooks(Size + 1, 1, _looks, LookV1)
+                    Call CopyFutilityLooks(Size + 1, 1, _looks, LookV2)
 
                     ReDim _sampleSizes(_looks(0).NumStages)
                     For _iterationCount = 0 To _looks(0).NumStages
@@ -949,8 +949,8 @@ Namespace ZENDEZO
                 Case 8
                     ReDim LookV1(Size + 1)
                     ReDim LookV2(Size + 1)
-                    Call CopyLooksBE(Size + 1, 2, _looks, LookV1)
-                    Call CopyLooksBFE(Size + 1, 2, _looks, LookV2)
+                    Call CopyLooks(Size + 1, 2, _looks, LookV1)
+                    Call CopyFutilityLooks(Size + 1, 2, _looks, LookV2)
 
                     ReDim _sampleSizes(_looks(0).NumStages)
                     For _iterationCount = 0 To _looks(0).NumStages
@@ -1000,10 +1000,10 @@ Namespace ZENDEZO
                     ReDim LookV2(Size + 1)
                     ReDim LookV3(Size + 1)
                     ReDim LookV4(Size + 1)
-                    Call CopyLooksBE(Size + 1, 2, _looks, LookV1)
-                    Call CopyLooksBFE(Size + 1, 2, _looks, LookV2)
-                    Call CopyLooksBH(Size + 1, 2, _looks, LookV3)
-                    Call CopyLooksBFH(Size + 1, 2, _looks, LookV4)
+                    Call CopyLooks(Size + 1, 2, _looks, LookV1)
+                    Call CopyFutilityLooks(Size + 1, 2, _looks, LookV2)
+                    Call CopyHarmLooks(Size + 1, 2, _looks, LookV3)
+                    Call CopyHarmFutilityLooks(Size + 1, 2, _looks, LookV4)
 
                     ReDim _sampleSizes(_looks(0).NumStages)
                     For _iterationCount = 0 To _looks(0).NumStages

@@ -651,7 +651,7 @@ Namespace ZENDEZO
                     Dim harmLooks(EntryCount + 1) As GroupSequentialModule.LookType
                     ' Efficacy and harm are run on separate copies built with factor 2.0, so
                     ' neither run sees the other's results. They are merged stage by stage below.
-                    CopyEfficacyLooks(EntryCount + 1, 2.0#, _looks, effLooks)
+                    CopyLooks(EntryCount + 1, 2.0#, _looks, effLooks)
                     CopyHarmLooks(EntryCount + 1, 2.0#, _looks, harmLooks)
                     PowerBoundaryTools.ApplySpendingTablesRepeat(effLooks, _panelForm)
                     PowerBoundaryTools.ApplySpendingTablesRepeat(harmLooks, _panelForm)
@@ -706,7 +706,7 @@ Namespace ZENDEZO
                     Dim futLooks(EntryCount + 1) As GroupSequentialModule.LookType
                     ' One-sided designs copy with factor 1.0; the two-sided and harm designs use
                     ' 2.0.
-                    CopyEfficacyLooks(EntryCount + 1, 1.0#, _looks, effLooks)
+                    CopyLooks(EntryCount + 1, 1.0#, _looks, effLooks)
                     CopyFutilityLooks(EntryCount + 1, 1.0#, _looks, futLooks)
                     ' SubjectIds starts at zero for stages 0 to NumStages and is handed to every
                     ' dual spending run.
@@ -758,7 +758,7 @@ Namespace ZENDEZO
                 Case 5
                     Dim effLooks(EntryCount + 1) As GroupSequentialModule.LookType
                     Dim futLooks(EntryCount + 1) As GroupSequentialModule.LookType
-                    CopyEfficacyLooks(EntryCount + 1, 2.0#, _looks, effLooks)
+                    CopyLooks(EntryCount + 1, 2.0#, _looks, effLooks)
                     CopyFutilityLooks(EntryCount + 1, 2.0#, _looks, futLooks)
                     ReDim SubjectIds(_looks(0).NumStages)
                     For Seed = 0 To _looks(0).NumStages
@@ -820,7 +820,7 @@ Namespace ZENDEZO
                     Dim futLooks(EntryCount + 1) As GroupSequentialModule.LookType
                     Dim harmLooks(EntryCount + 1) As GroupSequentialModule.LookType
                     Dim harmFutLooks(EntryCount + 1) As GroupSequentialModule.LookType
-                    CopyEfficacyLooks(EntryCount + 1, 2.0#, _looks, effLooks)
+                    CopyLooks(EntryCount + 1, 2.0#, _looks, effLooks)
                     CopyFutilityLooks(EntryCount + 1, 2.0#, _looks, futLooks)
                     CopyHarmLooks(EntryCount + 1, 2.0#, _looks, harmLooks)
                     CopyHarmFutilityLooks(EntryCount + 1, 2.0#, _looks, harmFutLooks)
@@ -917,7 +917,7 @@ Namespace ZENDEZO
                 Case 7
                     Dim effLooks(EntryCount + 1) As GroupSequentialModule.LookType
                     Dim futLooks(EntryCount + 1) As GroupSequentialModule.LookType
-                    CopyEfficacyLooks(EntryCount + 1, 1.0#, _looks, effLooks)
+                    CopyLooks(EntryCount + 1, 1.0#, _looks, effLooks)
                     CopyFutilityLooks(EntryCount + 1, 1.0#, _looks, futLooks)
                     ReDim SubjectIds(_looks(0).NumStages)
                     For Seed = 0 To _looks(0).NumStages
@@ -959,7 +959,7 @@ Namespace ZENDEZO
                 Case 8
                     Dim effLooks(EntryCount + 1) As GroupSequentialModule.LookType
                     Dim futLooks(EntryCount + 1) As GroupSequentialModule.LookType
-                    CopyEfficacyLooks(EntryCount + 1, 2.0#, _looks, effLooks)
+                    CopyLooks(EntryCount + 1, 2.0#, _looks, effLooks)
                     CopyFutilityLooks(EntryCount + 1, 2.0#, _looks, futLooks)
                     ReDim SubjectIds(_looks(0).NumStages)
                     For Seed = 0 To _looks(0).NumStages
@@ -1009,7 +1009,7 @@ Namespace ZENDEZO
                     Dim futLooks(EntryCount + 1) As GroupSequentialModule.LookType
                     Dim harmLooks(EntryCount + 1) As GroupSequentialModule.LookType
                     Dim harmFutLooks(EntryCount + 1) As GroupSequentialModule.LookType
-                    CopyEfficacyLooks(EntryCount + 1, 2.0#, _looks, effLooks)
+                    CopyLooks(EntryCount + 1, 2.0#, _looks, effLooks)
                     CopyFutilityLooks(EntryCount + 1, 2.0#, _looks, futLooks)
                     CopyHarmLooks(EntryCount + 1, 2.0#, _looks, harmLooks)
                     CopyHarmFutilityLooks(EntryCount + 1, 2.0#, _looks, harmFutLooks)

@@ -594,9 +594,9 @@ Namespace ZENDEZO
                     ' Same length as _looks because StageCount equals stageTotal. The records are
                     ' copied in, computed and copied back.
                     Dim boundLooks(StageCount + 1) As GroupSequentialModule.LookType
-                    BuildSingleBoundary(StageCount + 1, 1.0, _looks, boundLooks)
+                    CopyLooks(StageCount + 1, 1.0, _looks, boundLooks)
                     PowerBoundaryTools.ApplySpendingTablesRepeat(boundLooks, _panelForm)
-                    BuildSingleBoundary(StageCount + 1, 1.0, boundLooks, _looks)
+                    CopyLooks(StageCount + 1, 1.0, boundLooks, _looks)
                     For _stageCount = 0 To MarginTop
                         For k As Integer = 1 To _looks(_stageCount).NumStages
                             _looks(_stageCount).BE.LoBndZ(k) = _looks(_stageCount).Del(1).EffBndLow(k)
@@ -607,9 +607,9 @@ Namespace ZENDEZO
 
                 Case 2
                     Dim boundLooks(StageCount + 1) As GroupSequentialModule.LookType
-                    BuildSingleBoundary(StageCount + 1, 1.0, _looks, boundLooks)
+                    CopyLooks(StageCount + 1, 1.0, _looks, boundLooks)
                     PowerBoundaryTools.ApplySpendingTablesRepeat(boundLooks, _panelForm)
-                    BuildSingleBoundary(StageCount + 1, 1.0, boundLooks, _looks)
+                    CopyLooks(StageCount + 1, 1.0, boundLooks, _looks)
                     For _stageCount = 0 To MarginTop
                         ' This branch starts at look 0 and gives BE and BH the same lower bound.
                         For k As Integer = 0 To _looks(_stageCount).NumStages
@@ -626,8 +626,8 @@ Namespace ZENDEZO
                 Case 3
                     Dim effLooks(StageCount + 1) As GroupSequentialModule.LookType
                     Dim harmLooks(StageCount + 1) As GroupSequentialModule.LookType
-                    BuildEfficacyBoundary(StageCount + 1, 2.0, _looks, effLooks)
-                    BuildHarmBoundary(StageCount + 1, 2.0, _looks, harmLooks)
+                    CopyLooks(StageCount + 1, 2.0, _looks, effLooks)
+                    CopyHarmLooks(StageCount + 1, 2.0, _looks, harmLooks)
                     PowerBoundaryTools.ApplySpendingTablesRepeat(effLooks, _panelForm)
                     PowerBoundaryTools.ApplySpendingTablesRepeat(harmLooks, _panelForm)
                     For idx As Integer = 0 To StageCount + 1
@@ -684,8 +684,8 @@ Namespace ZENDEZO
                 Case 4
                     Dim effLooks(StageCount + 1) As GroupSequentialModule.LookType
                     Dim futLooks(StageCount + 1) As GroupSequentialModule.LookType
-                    BuildEfficacyBoundary(StageCount + 1, 1.0, _looks, effLooks)
-                    BuildFutilityBoundary(StageCount + 1, 1.0, _looks, futLooks)
+                    CopyLooks(StageCount + 1, 1.0, _looks, effLooks)
+                    CopyFutilityLooks(StageCount + 1, 1.0, _looks, futLooks)
                     ReDim StageSizes(_looks(0).NumStages)
                     For MaxStages = 0 To _looks(0).NumStages
                         ' Starts every record with no overlap adjustment before the first dual
@@ -729,8 +729,8 @@ Namespace ZENDEZO
                 Case 5
                     Dim effLooks(StageCount + 1) As GroupSequentialModule.LookType
                     Dim futLooks(StageCount + 1) As GroupSequentialModule.LookType
-                    BuildEfficacyBoundary(StageCount + 1, 2.0, _looks, effLooks)
-                    BuildFutilityBoundary(StageCount + 1, 2.0, _looks, futLooks)
+                    CopyLooks(StageCount + 1, 2.0, _looks, effLooks)
+                    CopyFutilityLooks(StageCount + 1, 2.0, _looks, futLooks)
                     ReDim StageSizes(_looks(0).NumStages)
                     For MaxStages = 0 To _looks(0).NumStages
                         StageSizes(MaxStages) = 0
@@ -784,10 +784,10 @@ Namespace ZENDEZO
                     Dim futLooks(StageCount + 1) As GroupSequentialModule.LookType
                     Dim harmLooks(StageCount + 1) As GroupSequentialModule.LookType
                     Dim harmFutLooks(StageCount + 1) As GroupSequentialModule.LookType
-                    BuildEfficacyBoundary(StageCount + 1, 2.0, _looks, effLooks)
-                    BuildFutilityBoundary(StageCount + 1, 2.0, _looks, futLooks)
-                    BuildHarmBoundary(StageCount + 1, 2.0, _looks, harmLooks)
-                    BuildHarmFutilityBoundary(StageCount + 1, 2.0, _looks, harmFutLooks)
+                    CopyLooks(StageCount + 1, 2.0, _looks, effLooks)
+                    CopyFutilityLooks(StageCount + 1, 2.0, _looks, futLooks)
+                    CopyHarmLooks(StageCount + 1, 2.0, _looks, harmLooks)
+                    CopyHarmFutilityLooks(StageCount + 1, 2.0, _looks, harmFutLooks)
                     ReDim StageSizes(_looks(0).NumStages)
                     For MaxStages = 0 To _looks(0).NumStages
                         StageSizes(MaxStages) = 0
@@ -886,8 +886,8 @@ Namespace ZENDEZO
                 Case 7
                     Dim effLooks(StageCount + 1) As GroupSequentialModule.LookType
                     Dim futLooks(StageCount + 1) As GroupSequentialModule.LookType
-                    BuildEfficacyBoundary(StageCount + 1, 1.0, _looks, effLooks)
-                    BuildFutilityBoundary(StageCount + 1, 1.0, _looks, futLooks)
+                    CopyLooks(StageCount + 1, 1.0, _looks, effLooks)
+                    CopyFutilityLooks(StageCount + 1, 1.0, _looks, futLooks)
                     ReDim StageSizes(_looks(0).NumStages)
                     For MaxStages = 0 To _looks(0).NumStages
                         StageSizes(MaxStages) = 0
@@ -926,8 +926,8 @@ Namespace ZENDEZO
                 Case 8
                     Dim effLooks(StageCount + 1) As GroupSequentialModule.LookType
                     Dim futLooks(StageCount + 1) As GroupSequentialModule.LookType
-                    BuildEfficacyBoundary(StageCount + 1, 2.0, _looks, effLooks)
-                    BuildFutilityBoundary(StageCount + 1, 2.0, _looks, futLooks)
+                    CopyLooks(StageCount + 1, 2.0, _looks, effLooks)
+                    CopyFutilityLooks(StageCount + 1, 2.0, _looks, futLooks)
                     ReDim StageSizes(_looks(0).NumStages)
                     For MaxStages = 0 To _looks(0).NumStages
                         StageSizes(MaxStages) = 0
@@ -976,10 +976,10 @@ Namespace ZENDEZO
                     Dim futLooks(StageCount + 1) As GroupSequentialModule.LookType
                     Dim harmLooks(StageCount + 1) As GroupSequentialModule.LookType
                     Dim harmFutLooks(StageCount + 1) As GroupSequentialModule.LookType
-                    BuildEfficacyBoundary(StageCount + 1, 2.0, _looks, effLooks)
-                    BuildFutilityBoundary(StageCount + 1, 2.0, _looks, futLooks)
-                    BuildHarmBoundary(StageCount + 1, 2.0, _looks, harmLooks)
-                    BuildHarmFutilityBoundary(StageCount + 1, 2.0, _looks, harmFutLooks)
+                    CopyLooks(StageCount + 1, 2.0, _looks, effLooks)
+                    CopyFutilityLooks(StageCount + 1, 2.0, _looks, futLooks)
+                    CopyHarmLooks(StageCount + 1, 2.0, _looks, harmLooks)
+                    CopyHarmFutilityLooks(StageCount + 1, 2.0, _looks, harmFutLooks)
                     ReDim StageSizes(_looks(0).NumStages)
                     For MaxStages = 0 To _looks(0).NumStages
                         StageSizes(MaxStages) = 0

@@ -786,8 +786,8 @@ Partial Public NotInheritable Class GSTwoSurv
             Case 3
                 effLooks3 = New GroupSequentialModule.LookType(LastIndex + 1) {}
                 hiLooks3 = New GroupSequentialModule.LookType(LastIndex + 1) {}
-                BuildEfficacyLooks(LastIndex + 1, 2, _looks, effLooks3)
-                BuildHighLooks(LastIndex + 1, 2, _looks, hiLooks3)
+                CopyLooks(LastIndex + 1, 2, _looks, effLooks3)
+                CopyHarmLooks(LastIndex + 1, 2, _looks, hiLooks3)
                 PowerBoundaryTools.ApplySpendingTablesRepeat(effLooks3, PanelForm)
                 PowerBoundaryTools.ApplySpendingTablesRepeat(hiLooks3, PanelForm)
                 ' Each look is replaced with a clone of the efficacy result. Any per-look field
@@ -837,8 +837,8 @@ Partial Public NotInheritable Class GSTwoSurv
             Case 4
                 effLooks4 = New GroupSequentialModule.LookType(LastIndex + 1) {}
                 futLooks4 = New GroupSequentialModule.LookType(LastIndex + 1) {}
-                BuildEfficacyLooks(LastIndex + 1, 1, _looks, effLooks4)
-                BuildFutilityLooks(LastIndex + 1, 1, _looks, futLooks4)
+                CopyLooks(LastIndex + 1, 1, _looks, effLooks4)
+                CopyFutilityLooks(LastIndex + 1, 1, _looks, futLooks4)
                 ' One counter per entry, starting at 0 for the dual spending tables. The overlap
                 ' searches in designs 5, 6, 8 and 9 raise the counters.
                 SubjectIds = New Integer(_looks(0).NumStages) {}
@@ -883,8 +883,8 @@ Partial Public NotInheritable Class GSTwoSurv
             Case 5
                 effLooks5 = New GroupSequentialModule.LookType(LastIndex + 1) {}
                 futLooks5 = New GroupSequentialModule.LookType(LastIndex + 1) {}
-                BuildEfficacyLooks(LastIndex + 1, 2, _looks, effLooks5)
-                BuildFutilityLooks(LastIndex + 1, 2, _looks, futLooks5)
+                CopyLooks(LastIndex + 1, 2, _looks, effLooks5)
+                CopyFutilityLooks(LastIndex + 1, 2, _looks, futLooks5)
                 SubjectIds = New Integer(_looks(0).NumStages) {}
                 For ObservationCount = 0 To _looks(0).NumStages
                     SubjectIds(ObservationCount) = 0
@@ -938,10 +938,10 @@ Partial Public NotInheritable Class GSTwoSurv
                 futLooks6 = New GroupSequentialModule.LookType(LastIndex + 1) {}
                 hiLooks6 = New GroupSequentialModule.LookType(LastIndex + 1) {}
                 hiFutLooks6 = New GroupSequentialModule.LookType(LastIndex + 1) {}
-                BuildEfficacyLooks(LastIndex + 1, 2, _looks, effLooks6)
-                BuildFutilityLooks(LastIndex + 1, 2, _looks, futLooks6)
-                BuildHighLooks(LastIndex + 1, 2, _looks, hiLooks6)
-                BuildHighFutilityLooks(LastIndex + 1, 2, _looks, hiFutLooks6)
+                CopyLooks(LastIndex + 1, 2, _looks, effLooks6)
+                CopyFutilityLooks(LastIndex + 1, 2, _looks, futLooks6)
+                CopyHarmLooks(LastIndex + 1, 2, _looks, hiLooks6)
+                CopyHarmFutilityLooks(LastIndex + 1, 2, _looks, hiFutLooks6)
                 SubjectIds = New Integer(_looks(0).NumStages) {}
                 For ObservationCount = 0 To _looks(0).NumStages
                     SubjectIds(ObservationCount) = 0
@@ -1030,8 +1030,8 @@ Partial Public NotInheritable Class GSTwoSurv
             Case 7
                 effLooks7 = New GroupSequentialModule.LookType(LastIndex + 1) {}
                 futLooks7 = New GroupSequentialModule.LookType(LastIndex + 1) {}
-                BuildEfficacyLooks(LastIndex + 1, 1, _looks, effLooks7)
-                BuildFutilityLooks(LastIndex + 1, 1, _looks, futLooks7)
+                CopyLooks(LastIndex + 1, 1, _looks, effLooks7)
+                CopyFutilityLooks(LastIndex + 1, 1, _looks, futLooks7)
                 SubjectIds = New Integer(_looks(0).NumStages) {}
                 For ObservationCount = 0 To _looks(0).NumStages
                     SubjectIds(ObservationCount) = 0
@@ -1069,8 +1069,8 @@ Partial Public NotInheritable Class GSTwoSurv
             Case 8
                 effLooks8 = New GroupSequentialModule.LookType(LastIndex + 1) {}
                 futLooks8 = New GroupSequentialModule.LookType(LastIndex + 1) {}
-                BuildEfficacyLooks(LastIndex + 1, 2, _looks, effLooks8)
-                BuildFutilityLooks(LastIndex + 1, 2, _looks, futLooks8)
+                CopyLooks(LastIndex + 1, 2, _looks, effLooks8)
+                CopyFutilityLooks(LastIndex + 1, 2, _looks, futLooks8)
                 SubjectIds = New Integer(_looks(0).NumStages) {}
                 For ObservationCount = 0 To _looks(0).NumStages
                     SubjectIds(ObservationCount) = 0
@@ -1118,10 +1118,10 @@ Partial Public NotInheritable Class GSTwoSurv
                 futLooks9 = New GroupSequentialModule.LookType(LastIndex + 1) {}
                 hiLooks9 = New GroupSequentialModule.LookType(LastIndex + 1) {}
                 hiFutLooks9 = New GroupSequentialModule.LookType(LastIndex + 1) {}
-                BuildEfficacyLooks(LastIndex + 1, 2, _looks, effLooks9)
-                BuildFutilityLooks(LastIndex + 1, 2, _looks, futLooks9)
-                BuildHighLooks(LastIndex + 1, 2, _looks, hiLooks9)
-                BuildHighFutilityLooks(LastIndex + 1, 2, _looks, hiFutLooks9)
+                CopyLooks(LastIndex + 1, 2, _looks, effLooks9)
+                CopyFutilityLooks(LastIndex + 1, 2, _looks, futLooks9)
+                CopyHarmLooks(LastIndex + 1, 2, _looks, hiLooks9)
+                CopyHarmFutilityLooks(LastIndex + 1, 2, _looks, hiFutLooks9)
                 SubjectIds = New Integer(_looks(0).NumStages) {}
                 For ObservationCount = 0 To _looks(0).NumStages
                     SubjectIds(ObservationCount) = 0

@@ -743,7 +743,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
             Case 3
                 Dim effLooks(LookCount + 1) As GroupSequentialModule.LookType
                 Dim harmLooks(LookCount + 1) As GroupSequentialModule.LookType
-                CopyEfficacyLooks(LookCount + 1, 2, _looks, effLooks)
+                CopyLooks(LookCount + 1, 2, _looks, effLooks)
                 CopyHarmLooks(LookCount + 1, 2, _looks, harmLooks)
                 PowerBoundaryTools.ApplySpendingTablesRepeat(effLooks, _panelForm)
                 PowerBoundaryTools.ApplySpendingTablesRepeat(harmLooks, _panelForm)
@@ -792,8 +792,8 @@ Partial Public NotInheritable Class GSTwoSurvNI
             Case 4
                 Dim effLooks(LookCount + 1) As GroupSequentialModule.LookType
                 Dim futEffLooks(LookCount + 1) As GroupSequentialModule.LookType
-                CopyEfficacyLooks(LookCount + 1, 1, _looks, effLooks)
-                CopyFutilityEfficacyLooks(LookCount + 1, 1, _looks, futEffLooks)
+                CopyLooks(LookCount + 1, 1, _looks, effLooks)
+                CopyFutilityLooks(LookCount + 1, 1, _looks, futEffLooks)
                 ReDim _groupIndices(_looks(0).NumStages)
                 For _iterationCount2 = 0 To _looks(0).NumStages
                     _groupIndices(_iterationCount2) = 0
@@ -833,8 +833,8 @@ Partial Public NotInheritable Class GSTwoSurvNI
             Case 5
                 Dim effLooks(LookCount + 1) As GroupSequentialModule.LookType
                 Dim futEffLooks(LookCount + 1) As GroupSequentialModule.LookType
-                CopyEfficacyLooks(LookCount + 1, 2, _looks, effLooks)
-                CopyFutilityEfficacyLooks(LookCount + 1, 2, _looks, futEffLooks)
+                CopyLooks(LookCount + 1, 2, _looks, effLooks)
+                CopyFutilityLooks(LookCount + 1, 2, _looks, futEffLooks)
                 ReDim _groupIndices(_looks(0).NumStages)
                 For _iterationCount2 = 0 To _looks(0).NumStages
                     _groupIndices(_iterationCount2) = 0
@@ -891,10 +891,10 @@ Partial Public NotInheritable Class GSTwoSurvNI
                 Dim futEffLooks(LookCount + 1) As GroupSequentialModule.LookType
                 Dim harmLooks(LookCount + 1) As GroupSequentialModule.LookType
                 Dim futHarmLooks(LookCount + 1) As GroupSequentialModule.LookType
-                CopyEfficacyLooks(LookCount + 1, 2, _looks, effLooks)
-                CopyFutilityEfficacyLooks(LookCount + 1, 2, _looks, futEffLooks)
+                CopyLooks(LookCount + 1, 2, _looks, effLooks)
+                CopyFutilityLooks(LookCount + 1, 2, _looks, futEffLooks)
                 CopyHarmLooks(LookCount + 1, 2, _looks, harmLooks)
-                CopyFutilityHarmLooks(LookCount + 1, 2, _looks, futHarmLooks)
+                CopyHarmFutilityLooks(LookCount + 1, 2, _looks, futHarmLooks)
                 ReDim _groupIndices(_looks(0).NumStages)
                 For _iterationCount2 = 0 To _looks(0).NumStages
                     _groupIndices(_iterationCount2) = 0
@@ -990,8 +990,8 @@ Partial Public NotInheritable Class GSTwoSurvNI
             Case 7
                 Dim effLooks(LookCount + 1) As GroupSequentialModule.LookType
                 Dim futEffLooks(LookCount + 1) As GroupSequentialModule.LookType
-                CopyEfficacyLooks(LookCount + 1, 1, _looks, effLooks)
-                CopyFutilityEfficacyLooks(LookCount + 1, 1, _looks, futEffLooks)
+                CopyLooks(LookCount + 1, 1, _looks, effLooks)
+                CopyFutilityLooks(LookCount + 1, 1, _looks, futEffLooks)
                 ReDim _groupIndices(_looks(0).NumStages)
                 For _iterationCount2 = 0 To _looks(0).NumStages
                     _groupIndices(_iterationCount2) = 0
@@ -1029,8 +1029,8 @@ Partial Public NotInheritable Class GSTwoSurvNI
             Case 8
                 Dim effLooks(LookCount + 1) As GroupSequentialModule.LookType
                 Dim futEffLooks(LookCount + 1) As GroupSequentialModule.LookType
-                CopyEfficacyLooks(LookCount + 1, 2, _looks, effLooks)
-                CopyFutilityEfficacyLooks(LookCount + 1, 2, _looks, futEffLooks)
+                CopyLooks(LookCount + 1, 2, _looks, effLooks)
+                CopyFutilityLooks(LookCount + 1, 2, _looks, futEffLooks)
                 ReDim _groupIndices(_looks(0).NumStages)
                 For _iterationCount2 = 0 To _looks(0).NumStages
                     _groupIndices(_iterationCount2) = 0
@@ -1078,10 +1078,10 @@ Partial Public NotInheritable Class GSTwoSurvNI
                 Dim futEffLooks(LookCount + 1) As GroupSequentialModule.LookType
                 Dim harmLooks(LookCount + 1) As GroupSequentialModule.LookType
                 Dim futHarmLooks(LookCount + 1) As GroupSequentialModule.LookType
-                CopyEfficacyLooks(LookCount + 1, 2, _looks, effLooks)
-                CopyFutilityEfficacyLooks(LookCount + 1, 2, _looks, futEffLooks)
+                CopyLooks(LookCount + 1, 2, _looks, effLooks)
+                CopyFutilityLooks(LookCount + 1, 2, _looks, futEffLooks)
                 CopyHarmLooks(LookCount + 1, 2, _looks, harmLooks)
-                CopyFutilityHarmLooks(LookCount + 1, 2, _looks, futHarmLooks)
+                CopyHarmFutilityLooks(LookCount + 1, 2, _looks, futHarmLooks)
                 ReDim _groupIndices(_looks(0).NumStages)
                 For _iterationCount2 = 0 To _looks(0).NumStages
                     _groupIndices(_iterationCount2) = 0

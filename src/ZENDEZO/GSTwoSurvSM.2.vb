@@ -784,7 +784,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
       ' Every stage look starts as a copy of the template, so this copy follows the checks above
       ' and precedes the per-design sections.
       For k As Integer = 1 To _looks(0).NumStages
-         CopyLook(_looks(0), _looks(k))
+         CopyLookSettings(_looks(0), _looks(k))
       Next k
 
       For _currentStage = 0 To _minTick
@@ -851,8 +851,8 @@ Partial Public NotInheritable Class GSTwoSurvSM
             Dim lookA(LookCount + 1) As GroupSequentialModule.LookType
             Dim lookB(LookCount + 1) As GroupSequentialModule.LookType
 
-            PrepareEfficacyLooks(LookCount + 1, 2, _looks, lookA)
-            PrepareHarmLooks(LookCount + 1, 2, _looks, lookB)
+            CopyLooks(LookCount + 1, 2, _looks, lookA)
+            CopyHarmLooks(LookCount + 1, 2, _looks, lookB)
 
             PowerBoundaryTools.ApplySpendingTablesRepeat(lookA, _panelForm)
             PowerBoundaryTools.ApplySpendingTablesRepeat(lookB, _panelForm)
@@ -924,8 +924,8 @@ Partial Public NotInheritable Class GSTwoSurvSM
             Dim lookA(LookCount + 1) As GroupSequentialModule.LookType
             Dim lookB(LookCount + 1) As GroupSequentialModule.LookType
 
-            PrepareEfficacyLooks(LookCount + 1, 1, _looks, lookA)
-            PrepareFutilityLooks(LookCount + 1, 1, _looks, lookB)
+            CopyLooks(LookCount + 1, 1, _looks, lookA)
+            CopyFutilityLooks(LookCount + 1, 1, _looks, lookB)
             ' _sampleSizes holds one adjustment count per stage. Designs 4 and 7 never raise it,
             ' so it stays all zeros there.
             ReDim _sampleSizes(_looks(0).NumStages)
@@ -986,8 +986,8 @@ Partial Public NotInheritable Class GSTwoSurvSM
             Dim lookA(LookCount + 1) As GroupSequentialModule.LookType
             Dim lookB(LookCount + 1) As GroupSequentialModule.LookType
 
-            PrepareEfficacyLooks(LookCount + 1, 2, _looks, lookA)
-            PrepareFutilityLooks(LookCount + 1, 2, _looks, lookB)
+            CopyLooks(LookCount + 1, 2, _looks, lookA)
+            CopyFutilityLooks(LookCount + 1, 2, _looks, lookB)
             ReDim _sampleSizes(_looks(0).NumStages)
             For _rankIndex = 0 To _looks(0).NumStages
                _sampleSizes(_rankIndex) = 0
@@ -1049,10 +1049,10 @@ Partial Public NotInheritable Class GSTwoSurvSM
             Dim lookC(LookCount + 1) As GroupSequentialModule.LookType
             Dim lookD(LookCount + 1) As GroupSequentialModule.LookType
 
-            PrepareEfficacyLooks(LookCount + 1, 2, _looks, lookA)
-            PrepareFutilityLooks(LookCount + 1, 2, _looks, lookB)
-            PrepareHarmLooks(LookCount + 1, 2, _looks, lookC)
-            PrepareHarmFutilityLooks(LookCount + 1, 2, _looks, lookD)
+            CopyLooks(LookCount + 1, 2, _looks, lookA)
+            CopyFutilityLooks(LookCount + 1, 2, _looks, lookB)
+            CopyHarmLooks(LookCount + 1, 2, _looks, lookC)
+            CopyHarmFutilityLooks(LookCount + 1, 2, _looks, lookD)
             ReDim _sampleSizes(_looks(0).NumStages)
             For _rankIndex = 0 To _looks(0).NumStages
                _sampleSizes(_rankIndex) = 0
@@ -1166,8 +1166,8 @@ Partial Public NotInheritable Class GSTwoSurvSM
             Dim lookA(LookCount + 1) As GroupSequentialModule.LookType
             Dim lookB(LookCount + 1) As GroupSequentialModule.LookType
 
-            PrepareEfficacyLooks(LookCount + 1, 1, _looks, lookA)
-            PrepareFutilityLooks(LookCount + 1, 1, _looks, lookB)
+            CopyLooks(LookCount + 1, 1, _looks, lookA)
+            CopyFutilityLooks(LookCount + 1, 1, _looks, lookB)
             ReDim _sampleSizes(_looks(0).NumStages)
             For _rankIndex = 0 To _looks(0).NumStages
                _sampleSizes(_rankIndex) = 0
@@ -1223,8 +1223,8 @@ Partial Public NotInheritable Class GSTwoSurvSM
             Dim lookA(LookCount + 1) As GroupSequentialModule.LookType
             Dim lookB(LookCount + 1) As GroupSequentialModule.LookType
 
-            PrepareEfficacyLooks(LookCount + 1, 2, _looks, lookA)
-            PrepareFutilityLooks(LookCount + 1, 2, _looks, lookB)
+            CopyLooks(LookCount + 1, 2, _looks, lookA)
+            CopyFutilityLooks(LookCount + 1, 2, _looks, lookB)
             ReDim _sampleSizes(_looks(0).NumStages)
             For _rankIndex = 0 To _looks(0).NumStages
                _sampleSizes(_rankIndex) = 0
@@ -1280,10 +1280,10 @@ Partial Public NotInheritable Class GSTwoSurvSM
             Dim lookC(LookCount + 1) As GroupSequentialModule.LookType
             Dim lookD(LookCount + 1) As GroupSequentialModule.LookType
 
-            PrepareEfficacyLooks(LookCount + 1, 2, _looks, lookA)
-            PrepareFutilityLooks(LookCount + 1, 2, _looks, lookB)
-            PrepareHarmLooks(LookCount + 1, 2, _looks, lookC)
-            PrepareHarmFutilityLooks(LookCount + 1, 2, _looks, lookD)
+            CopyLooks(LookCount + 1, 2, _looks, lookA)
+            CopyFutilityLooks(LookCount + 1, 2, _looks, lookB)
+            CopyHarmLooks(LookCount + 1, 2, _looks, lookC)
+            CopyHarmFutilityLooks(LookCount + 1, 2, _looks, lookD)
             ReDim _sampleSizes(_looks(0).NumStages)
             For _rankIndex = 0 To _looks(0).NumStages
                _sampleSizes(_rankIndex) = 0
