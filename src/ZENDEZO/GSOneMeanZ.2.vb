@@ -524,9 +524,9 @@ Partial Public NotInheritable Class GSOneMeanZ
                 ' The boundaries are copied into a work array, the spending tables are applied,
                 ' and the result is copied back into _looks.
                 Dim singleLooks(_groupCount + 1) As GroupSequentialModule.LookType
-                ComputeSingleBoundaries(_groupCount + 1, 1, _looks, singleLooks)
+                CopyLooks(_groupCount + 1, 1, _looks, singleLooks)
                 PowerBoundaryTools.ApplySpendingTablesRepeat(singleLooks, ParentPanel)
-                ComputeSingleBoundaries(_groupCount + 1, 1, singleLooks, _looks)
+                CopyLooks(_groupCount + 1, 1, singleLooks, _looks)
                 For _currentStage = 0 To StartColumn
                     For k As Integer = 1 To _looks(_currentStage).NumStages
                         'Save lower and upper boundaries for tables
@@ -538,9 +538,9 @@ Partial Public NotInheritable Class GSOneMeanZ
 
             Case 2
                 Dim singleLooks(_groupCount + 1) As GroupSequentialModule.LookType
-                ComputeSingleBoundaries(_groupCount + 1, 1, _looks, singleLooks)
+                CopyLooks(_groupCount + 1, 1, _looks, singleLooks)
                 PowerBoundaryTools.ApplySpendingTablesRepeat(singleLooks, ParentPanel)
-                ComputeSingleBoundaries(_groupCount + 1, 1, singleLooks, _looks)
+                CopyLooks(_groupCount + 1, 1, singleLooks, _looks)
                 For _currentStage = 0 To StartColumn
                     ' Unlike the other designs, this loop starts at stage 0, so index 0 of each
                     ' boundary array is filled as well.
@@ -559,8 +559,8 @@ Partial Public NotInheritable Class GSOneMeanZ
             Case 3
                 Dim efficacyLooks(_groupCount + 1) As GroupSequentialModule.LookType
                 Dim upperLooks(_groupCount + 1) As GroupSequentialModule.LookType
-                ComputeEfficacyBoundaries(_groupCount + 1, 2, _looks, efficacyLooks)
-                ComputeUpperBoundaries(_groupCount + 1, 2, _looks, upperLooks)
+                CopyLooks(_groupCount + 1, 2, _looks, efficacyLooks)
+                CopyHarmLooks(_groupCount + 1, 2, _looks, upperLooks)
                 PowerBoundaryTools.ApplySpendingTablesRepeat(efficacyLooks, ParentPanel)
                 PowerBoundaryTools.ApplySpendingTablesRepeat(upperLooks, ParentPanel)
                 ' Assigning a clone of efficacyLooks replaces every field of each look.
@@ -613,8 +613,8 @@ Partial Public NotInheritable Class GSOneMeanZ
             Case 4
                 Dim efficacyLooks(_groupCount + 1) As GroupSequentialModule.LookType
                 Dim lowerLooks(_groupCount + 1) As GroupSequentialModule.LookType
-                ComputeEfficacyBoundaries(_groupCount + 1, 1, _looks, efficacyLooks)
-                ComputeLowerBoundaries(_groupCount + 1, 1, _looks, lowerLooks)
+                CopyLooks(_groupCount + 1, 1, _looks, efficacyLooks)
+                CopyFutilityLooks(_groupCount + 1, 1, _looks, lowerLooks)
                 ReDim SelectedIndices(_looks(0).NumStages)
                 For SampleSizeTotal = 0 To _looks(0).NumStages
                     SelectedIndices(SampleSizeTotal) = 0
@@ -655,8 +655,8 @@ Partial Public NotInheritable Class GSOneMeanZ
             Case 5
                 Dim efficacyLooks(_groupCount + 1) As GroupSequentialModule.LookType
                 Dim lowerLooks(_groupCount + 1) As GroupSequentialModule.LookType
-                ComputeEfficacyBoundaries(_groupCount + 1, 2, _looks, efficacyLooks)
-                ComputeLowerBoundaries(_groupCount + 1, 2, _looks, lowerLooks)
+                CopyLooks(_groupCount + 1, 2, _looks, efficacyLooks)
+                CopyFutilityLooks(_groupCount + 1, 2, _looks, lowerLooks)
                 ReDim SelectedIndices(_looks(0).NumStages)
                 For SampleSizeTotal = 0 To _looks(0).NumStages
                     SelectedIndices(SampleSizeTotal) = 0
@@ -708,10 +708,10 @@ Partial Public NotInheritable Class GSOneMeanZ
                 Dim lowerLooks(_groupCount + 1) As GroupSequentialModule.LookType
                 Dim upperLooks(_groupCount + 1) As GroupSequentialModule.LookType
                 Dim upperLowerLooks(_groupCount + 1) As GroupSequentialModule.LookType
-                ComputeEfficacyBoundaries(_groupCount + 1, 2, _looks, efficacyLooks)
-                ComputeLowerBoundaries(_groupCount + 1, 2, _looks, lowerLooks)
-                ComputeUpperBoundaries(_groupCount + 1, 2, _looks, upperLooks)
-                ComputeUpperLowerBoundaries(_groupCount + 1, 2, _looks, upperLowerLooks)
+                CopyLooks(_groupCount + 1, 2, _looks, efficacyLooks)
+                CopyFutilityLooks(_groupCount + 1, 2, _looks, lowerLooks)
+                CopyHarmLooks(_groupCount + 1, 2, _looks, upperLooks)
+                CopyHarmFutilityLooks(_groupCount + 1, 2, _looks, upperLowerLooks)
                 ReDim SelectedIndices(_looks(0).NumStages)
                 For SampleSizeTotal = 0 To _looks(0).NumStages
                     SelectedIndices(SampleSizeTotal) = 0
@@ -801,8 +801,8 @@ Partial Public NotInheritable Class GSOneMeanZ
             Case 7
                 Dim efficacyLooks(_groupCount + 1) As GroupSequentialModule.LookType
                 Dim lowerLooks(_groupCount + 1) As GroupSequentialModule.LookType
-                ComputeEfficacyBoundaries(_groupCount + 1, 1, _looks, efficacyLooks)
-                ComputeLowerBoundaries(_groupCount + 1, 1, _looks, lowerLooks)
+                CopyLooks(_groupCount + 1, 1, _looks, efficacyLooks)
+                CopyFutilityLooks(_groupCount + 1, 1, _looks, lowerLooks)
                 ReDim SelectedIndices(_looks(0).NumStages)
                 For SampleSizeTotal = 0 To _looks(0).NumStages
                     SelectedIndices(SampleSizeTotal) = 0
@@ -841,8 +841,8 @@ Partial Public NotInheritable Class GSOneMeanZ
             Case 8
                 Dim efficacyLooks(_groupCount + 1) As GroupSequentialModule.LookType
                 Dim lowerLooks(_groupCount + 1) As GroupSequentialModule.LookType
-                ComputeEfficacyBoundaries(_groupCount + 1, 2, _looks, efficacyLooks)
-                ComputeLowerBoundaries(_groupCount + 1, 2, _looks, lowerLooks)
+                CopyLooks(_groupCount + 1, 2, _looks, efficacyLooks)
+                CopyFutilityLooks(_groupCount + 1, 2, _looks, lowerLooks)
                 ReDim SelectedIndices(_looks(0).NumStages)
                 For SampleSizeTotal = 0 To _looks(0).NumStages
                     SelectedIndices(SampleSizeTotal) = 0
@@ -889,10 +889,10 @@ Partial Public NotInheritable Class GSOneMeanZ
                 Dim lowerLooks(_groupCount + 1) As GroupSequentialModule.LookType
                 Dim upperLooks(_groupCount + 1) As GroupSequentialModule.LookType
                 Dim upperLowerLooks(_groupCount + 1) As GroupSequentialModule.LookType
-                ComputeEfficacyBoundaries(_groupCount + 1, 2, _looks, efficacyLooks)
-                ComputeLowerBoundaries(_groupCount + 1, 2, _looks, lowerLooks)
-                ComputeUpperBoundaries(_groupCount + 1, 2, _looks, upperLooks)
-                ComputeUpperLowerBoundaries(_groupCount + 1, 2, _looks, upperLowerLooks)
+                CopyLooks(_groupCount + 1, 2, _looks, efficacyLooks)
+                CopyFutilityLooks(_groupCount + 1, 2, _looks, lowerLooks)
+                CopyHarmLooks(_groupCount + 1, 2, _looks, upperLooks)
+                CopyHarmFutilityLooks(_groupCount + 1, 2, _looks, upperLowerLooks)
                 ReDim SelectedIndices(_looks(0).NumStages)
                 For SampleSizeTotal = 0 To _looks(0).NumStages
                     SelectedIndices(SampleSizeTotal) = 0

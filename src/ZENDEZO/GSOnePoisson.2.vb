@@ -575,8 +575,8 @@ Namespace ZENDEZO
                 Case 3
                     ReDim Pow(Limit + 1)
                     ReDim Pow3(Limit + 1)
-                    Call ComputeUpperPower(Limit + 1, 2.0#, Looks, Pow)
-                    Call ComputeLowerPower(Limit + 1, 2.0#, Looks, Pow3)
+                    Call CopyLooks(Limit + 1, 2.0#, Looks, Pow)
+                    Call CopyHarmLooks(Limit + 1, 2.0#, Looks, Pow3)
                     Call PowerBoundaryTools.ApplySpendingTablesRepeat(Pow, _panelForm)
                     Call PowerBoundaryTools.ApplySpendingTablesRepeat(Pow3, _panelForm)
                     For iLook = 0 To Limit + 1
@@ -628,8 +628,8 @@ Namespace ZENDEZO
                 Case 4
                     ReDim Pow(Limit + 1)
                     ReDim Pow2(Limit + 1)
-                    Call ComputeUpperPower(Limit + 1, 1.0#, Looks, Pow)
-                    Call ComputeUpperFutility(Limit + 1, 1.0#, Looks, Pow2)
+                    Call CopyLooks(Limit + 1, 1.0#, Looks, Pow)
+                    Call CopyFutilityLooks(Limit + 1, 1.0#, Looks, Pow2)
                     ' GroupIndexes runs from 0 to NumStages and starts at 0. The crossing scans
                     ' below index it by look, not by stage.
                     ReDim GroupIndexes(Looks(0).NumStages)
@@ -670,8 +670,8 @@ Namespace ZENDEZO
                 Case 5
                     ReDim Pow(Limit + 1)
                     ReDim Pow2(Limit + 1)
-                    Call ComputeUpperPower(Limit + 1, 2.0#, Looks, Pow)
-                    Call ComputeUpperFutility(Limit + 1, 2.0#, Looks, Pow2)
+                    Call CopyLooks(Limit + 1, 2.0#, Looks, Pow)
+                    Call CopyFutilityLooks(Limit + 1, 2.0#, Looks, Pow2)
                     ReDim GroupIndexes(Looks(0).NumStages)
                     For Precision = 0 To Looks(0).NumStages
                         GroupIndexes(Precision) = 0
@@ -723,10 +723,10 @@ Namespace ZENDEZO
                     ReDim Pow2(Limit + 1)
                     ReDim Pow3(Limit + 1)
                     ReDim Pow2Lower(Limit + 1)
-                    Call ComputeUpperPower(Limit + 1, 2.0#, Looks, Pow)
-                    Call ComputeUpperFutility(Limit + 1, 2.0#, Looks, Pow2)
-                    Call ComputeLowerPower(Limit + 1, 2.0#, Looks, Pow3)
-                    Call ComputeLowerFutility(Limit + 1, 2.0#, Looks, Pow2Lower)
+                    Call CopyLooks(Limit + 1, 2.0#, Looks, Pow)
+                    Call CopyFutilityLooks(Limit + 1, 2.0#, Looks, Pow2)
+                    Call CopyHarmLooks(Limit + 1, 2.0#, Looks, Pow3)
+                    Call CopyHarmFutilityLooks(Limit + 1, 2.0#, Looks, Pow2Lower)
                     ReDim GroupIndexes(Looks(0).NumStages)
                     For Precision = 0 To Looks(0).NumStages
                         GroupIndexes(Precision) = 0
@@ -819,8 +819,8 @@ Namespace ZENDEZO
                 Case 7
                     ReDim Pow(Limit + 1)
                     ReDim Pow2(Limit + 1)
-                    Call ComputeUpperPower(Limit + 1, 1.0#, Looks, Pow)
-                    Call ComputeUpperFutility(Limit + 1, 1.0#, Looks, Pow2)
+                    Call CopyLooks(Limit + 1, 1.0#, Looks, Pow)
+                    Call CopyFutilityLooks(Limit + 1, 1.0#, Looks, Pow2)
                     ReDim GroupIndexes(Looks(0).NumStages)
                     For Precision = 0 To Looks(0).NumStages
                         GroupIndexes(Precision) = 0
@@ -858,8 +858,8 @@ Namespace ZENDEZO
                 Case 8
                     ReDim Pow(Limit + 1)
                     ReDim Pow2(Limit + 1)
-                    Call ComputeUpperPower(Limit + 1, 2.0#, Looks, Pow)
-                    Call ComputeUpperFutility(Limit + 1, 2.0#, Looks, Pow2)
+                    Call CopyLooks(Limit + 1, 2.0#, Looks, Pow)
+                    Call CopyFutilityLooks(Limit + 1, 2.0#, Looks, Pow2)
                     ReDim GroupIndexes(Looks(0).NumStages)
                     For Precision = 0 To Looks(0).NumStages
                         GroupIndexes(Precision) = 0
@@ -905,10 +905,10 @@ Namespace ZENDEZO
                     ReDim Pow2(Limit + 1)
                     ReDim Pow3(Limit + 1)
                     ReDim Pow2Lower(Limit + 1)
-                    Call ComputeUpperPower(Limit + 1, 2.0#, Looks, Pow)
-                    Call ComputeUpperFutility(Limit + 1, 2.0#, Looks, Pow2)
-                    Call ComputeLowerPower(Limit + 1, 2.0#, Looks, Pow3)
-                    Call ComputeLowerFutility(Limit + 1, 2.0#, Looks, Pow2Lower)
+                    Call CopyLooks(Limit + 1, 2.0#, Looks, Pow)
+                    Call CopyFutilityLooks(Limit + 1, 2.0#, Looks, Pow2)
+                    Call CopyHarmLooks(Limit + 1, 2.0#, Looks, Pow3)
+                    Call CopyHarmFutilityLooks(Limit + 1, 2.0#, Looks, Pow2Lower)
                     ReDim GroupIndexes(Looks(0).NumStages)
                     For Precision = 0 To Looks(0).NumStages
                         GroupIndexes(Precision) = 0

@@ -645,8 +645,8 @@ Partial Public NotInheritable Class GSOnePoissonNI
 				ReDim greaterLooks(_lookCount + 1)
 				' Separate less-side and greater-side copies are built and solved independently.
 				' Designs 4 and 7 pass a factor of 1.0, and the other multi-copy designs pass 2.0.
-				Call SetL1BetaMinusTypeINULess(_lookCount + 1, 2.0#, _looks, lessLooks)
-				Call SetL1BetaMinusTypeINUGreater(_lookCount + 1, 2.0#, _looks, greaterLooks)
+				Call CopyLooks(_lookCount + 1, 2.0#, _looks, lessLooks)
+				Call CopyHarmLooks(_lookCount + 1, 2.0#, _looks, greaterLooks)
 				PowerBoundaryTools.ApplySpendingTablesRepeat(lessLooks, _panelForm)
 				PowerBoundaryTools.ApplySpendingTablesRepeat(greaterLooks, _panelForm)
 				For Irow = 0 To _lookCount + 1
@@ -706,8 +706,8 @@ Partial Public NotInheritable Class GSOnePoissonNI
 			Case 4
 				ReDim lessLooks(_lookCount + 1)
 				ReDim lessFlipLooks(_lookCount + 1)
-				Call SetL1BetaMinusTypeINULess(_lookCount + 1, 1.0#, _looks, lessLooks)
-				Call SetL1BetaMinusTypeINULessBetaFlip(_lookCount + 1, 1.0#, _looks, lessFlipLooks)
+				Call CopyLooks(_lookCount + 1, 1.0#, _looks, lessLooks)
+				Call CopyFutilityLooks(_lookCount + 1, 1.0#, _looks, lessFlipLooks)
 				ReDim GroupIndices(_looks(0).NumStages)
 				For LineCount = 0 To _looks(0).NumStages
 					GroupIndices(LineCount) = 0
@@ -750,8 +750,8 @@ Partial Public NotInheritable Class GSOnePoissonNI
 			Case 5
 				ReDim lessLooks(_lookCount + 1)
 				ReDim lessFlipLooks(_lookCount + 1)
-				Call SetL1BetaMinusTypeINULess(_lookCount + 1, 2.0#, _looks, lessLooks)
-				Call SetL1BetaMinusTypeINULessBetaFlip(_lookCount + 1, 2.0#, _looks, lessFlipLooks)
+				Call CopyLooks(_lookCount + 1, 2.0#, _looks, lessLooks)
+				Call CopyFutilityLooks(_lookCount + 1, 2.0#, _looks, lessFlipLooks)
 
 				ReDim GroupIndices(_looks(0).NumStages)
 				For LineCount = 0 To _looks(0).NumStages
@@ -805,10 +805,10 @@ Partial Public NotInheritable Class GSOnePoissonNI
 				ReDim lessFlipLooks(_lookCount + 1)
 				ReDim greaterLooks(_lookCount + 1)
 				ReDim greaterFlipLooks(_lookCount + 1)
-				Call SetL1BetaMinusTypeINULess(_lookCount + 1, 2.0#, _looks, lessLooks)
-				Call SetL1BetaMinusTypeINULessBetaFlip(_lookCount + 1, 2.0#, _looks, lessFlipLooks)
-				Call SetL1BetaMinusTypeINUGreater(_lookCount + 1, 2.0#, _looks, greaterLooks)
-				Call SetL1BetaMinusTypeINUGreaterBetaFlip(_lookCount + 1, 2.0#, _looks, greaterFlipLooks)
+				Call CopyLooks(_lookCount + 1, 2.0#, _looks, lessLooks)
+				Call CopyFutilityLooks(_lookCount + 1, 2.0#, _looks, lessFlipLooks)
+				Call CopyHarmLooks(_lookCount + 1, 2.0#, _looks, greaterLooks)
+				Call CopyHarmFutilityLooks(_lookCount + 1, 2.0#, _looks, greaterFlipLooks)
 
 				ReDim GroupIndices(_looks(0).NumStages)
 				For LineCount = 0 To _looks(0).NumStages
@@ -906,8 +906,8 @@ Partial Public NotInheritable Class GSOnePoissonNI
 			Case 7
 				ReDim lessLooks(_lookCount + 1)
 				ReDim lessFlipLooks(_lookCount + 1)
-				Call SetL1BetaMinusTypeINULess(_lookCount + 1, 1.0#, _looks, lessLooks)
-				Call SetL1BetaMinusTypeINULessBetaFlip(_lookCount + 1, 1.0#, _looks, lessFlipLooks)
+				Call CopyLooks(_lookCount + 1, 1.0#, _looks, lessLooks)
+				Call CopyFutilityLooks(_lookCount + 1, 1.0#, _looks, lessFlipLooks)
 
 				ReDim GroupIndices(_looks(0).NumStages)
 				For LineCount = 0 To _looks(0).NumStages
@@ -948,8 +948,8 @@ Partial Public NotInheritable Class GSOnePoissonNI
 			Case 8
 				ReDim lessLooks(_lookCount + 1)
 				ReDim lessFlipLooks(_lookCount + 1)
-				Call SetL1BetaMinusTypeINULess(_lookCount + 1, 2.0#, _looks, lessLooks)
-				Call SetL1BetaMinusTypeINULessBetaFlip(_lookCount + 1, 2.0#, _looks, lessFlipLooks)
+				Call CopyLooks(_lookCount + 1, 2.0#, _looks, lessLooks)
+				Call CopyFutilityLooks(_lookCount + 1, 2.0#, _looks, lessFlipLooks)
 
 				ReDim GroupIndices(_looks(0).NumStages)
 				For LineCount = 0 To _looks(0).NumStages
@@ -1000,10 +1000,10 @@ Partial Public NotInheritable Class GSOnePoissonNI
 				ReDim lessFlipLooks(_lookCount + 1)
 				ReDim greaterLooks(_lookCount + 1)
 				ReDim greaterFlipLooks(_lookCount + 1)
-				Call SetL1BetaMinusTypeINULess(_lookCount + 1, 2.0#, _looks, lessLooks)
-				Call SetL1BetaMinusTypeINULessBetaFlip(_lookCount + 1, 2.0#, _looks, lessFlipLooks)
-				Call SetL1BetaMinusTypeINUGreater(_lookCount + 1, 2.0#, _looks, greaterLooks)
-				Call SetL1BetaMinusTypeINUGreaterBetaFlip(_lookCount + 1, 2.0#, _looks, greaterFlipLooks)
+				Call CopyLooks(_lookCount + 1, 2.0#, _looks, lessLooks)
+				Call CopyFutilityLooks(_lookCount + 1, 2.0#, _looks, lessFlipLooks)
+				Call CopyHarmLooks(_lookCount + 1, 2.0#, _looks, greaterLooks)
+				Call CopyHarmFutilityLooks(_lookCount + 1, 2.0#, _looks, greaterFlipLooks)
 
 				ReDim GroupIndices(_looks(0).NumStages)
 				For LineCount = 0 To _looks(0).NumStages

@@ -615,11 +615,11 @@ Partial Public NotInheritable Class GSOnePoissonSM
                     ' The work arrays have LookCount + 2 entries, the same as _lookTypes, so the
                     ' conversions map look for look.
                     Dim GSRptLook(LookCount + 1) As GroupSequentialModule.LookType
-                    ConvertBounds(LookCount + 1, 1.0, _lookTypes, GSRptLook)
+                    CopyLooks(LookCount + 1, 1.0, _lookTypes, GSRptLook)
                     PowerBoundaryTools.ApplySpendingTablesRepeat(GSRptLook, _panelForm)
                     ' Designs 1 and 2 convert the results back into _lookTypes in place rather
                     ' than cloning.
-                    ConvertBounds(LookCount + 1, 1.0, GSRptLook, _lookTypes)
+                    CopyLooks(LookCount + 1, 1.0, GSRptLook, _lookTypes)
                     For _currentStage2 = 0 To _minEnrollment
                         For J As Integer = 1 To _lookTypes(_currentStage2).NumStages
                             _lookTypes(_currentStage2).BE.LoBndZ(J) = _lookTypes(_currentStage2).Del(1).EffBndLow(J)
@@ -630,9 +630,9 @@ Partial Public NotInheritable Class GSOnePoissonSM
 
                 Case 2 'GSF
                     Dim GSRptLook(LookCount + 1) As GroupSequentialModule.LookType
-                    ConvertBounds(LookCount + 1, 1.0, _lookTypes, GSRptLook)
+                    CopyLooks(LookCount + 1, 1.0, _lookTypes, GSRptLook)
                     PowerBoundaryTools.ApplySpendingTablesRepeat(GSRptLook, _panelForm)
-                    ConvertBounds(LookCount + 1, 1.0, GSRptLook, _lookTypes)
+                    CopyLooks(LookCount + 1, 1.0, GSRptLook, _lookTypes)
                     For _currentStage2 = 0 To _minEnrollment
                         For J As Integer = 0 To _lookTypes(_currentStage2).NumStages
                             _lookTypes(_currentStage2).BE.LoBndZ(J) = _lookTypes(_currentStage2).Del(1).EffBndLow(J)
@@ -648,8 +648,8 @@ Partial Public NotInheritable Class GSOnePoissonSM
                 Case 3 'GSU One sided GSU
                     Dim GSRptLook(LookCount + 1) As GroupSequentialModule.LookType
                     Dim GSRptLook2(LookCount + 1) As GroupSequentialModule.LookType
-                    ConvertBoundsBE(LookCount + 1, 2.0, _lookTypes, GSRptLook)
-                    ConvertBoundsBH(LookCount + 1, 2.0, _lookTypes, GSRptLook2)
+                    CopyLooks(LookCount + 1, 2.0, _lookTypes, GSRptLook)
+                    CopyHarmLooks(LookCount + 1, 2.0, _lookTypes, GSRptLook2)
                     PowerBoundaryTools.ApplySpendingTablesRepeat(GSRptLook, _panelForm)
                     PowerBoundaryTools.ApplySpendingTablesRepeat(GSRptLook2, _panelForm)
 
@@ -706,8 +706,8 @@ Partial Public NotInheritable Class GSOnePoissonSM
                 Case 4 'BS 2-sided symmetric
                     Dim GSRptLook(LookCount + 1) As GroupSequentialModule.LookType
                     Dim GSRptLook2(LookCount + 1) As GroupSequentialModule.LookType
-                    ConvertBoundsBE(LookCount + 1, 1.0, _lookTypes, GSRptLook)
-                    ConvertBoundsBFE(LookCount + 1, 1.0, _lookTypes, GSRptLook2)
+                    CopyLooks(LookCount + 1, 1.0, _lookTypes, GSRptLook)
+                    CopyFutilityLooks(LookCount + 1, 1.0, _lookTypes, GSRptLook2)
                     ReDim _groupSizes(_lookTypes(0).NumStages)
                     For _precisionDigits = 0 To _lookTypes(0).NumStages
                         _groupSizes(_precisionDigits) = 0
@@ -753,8 +753,8 @@ Partial Public NotInheritable Class GSOnePoissonSM
                 Case 5 'FS 2-sided symmetric
                     Dim GSRptLook(LookCount + 1) As GroupSequentialModule.LookType
                     Dim GSRptLook2(LookCount + 1) As GroupSequentialModule.LookType
-                    ConvertBoundsBE(LookCount + 1, 2.0, _lookTypes, GSRptLook)
-                    ConvertBoundsBFE(LookCount + 1, 2.0, _lookTypes, GSRptLook2)
+                    CopyLooks(LookCount + 1, 2.0, _lookTypes, GSRptLook)
+                    CopyFutilityLooks(LookCount + 1, 2.0, _lookTypes, GSRptLook2)
                     ReDim _groupSizes(_lookTypes(0).NumStages)
                     For _precisionDigits = 0 To _lookTypes(0).NumStages
                         _groupSizes(_precisionDigits) = 0
@@ -808,10 +808,10 @@ Partial Public NotInheritable Class GSOnePoissonSM
                     Dim GSRptLook2(LookCount + 1) As GroupSequentialModule.LookType
                     Dim GSRptLook3(LookCount + 1) As GroupSequentialModule.LookType
                     Dim GSRptLook4(LookCount + 1) As GroupSequentialModule.LookType
-                    ConvertBoundsBE(LookCount + 1, 2.0, _lookTypes, GSRptLook)
-                    ConvertBoundsBFE(LookCount + 1, 2.0, _lookTypes, GSRptLook2)
-                    ConvertBoundsBH(LookCount + 1, 2.0, _lookTypes, GSRptLook3)
-                    ConvertBoundsBFH(LookCount + 1, 2.0, _lookTypes, GSRptLook4)
+                    CopyLooks(LookCount + 1, 2.0, _lookTypes, GSRptLook)
+                    CopyFutilityLooks(LookCount + 1, 2.0, _lookTypes, GSRptLook2)
+                    CopyHarmLooks(LookCount + 1, 2.0, _lookTypes, GSRptLook3)
+                    CopyHarmFutilityLooks(LookCount + 1, 2.0, _lookTypes, GSRptLook4)
                     ReDim _groupSizes(_lookTypes(0).NumStages)
                     For _precisionDigits = 0 To _lookTypes(0).NumStages
                         _groupSizes(_precisionDigits) = 0
@@ -917,8 +917,8 @@ Partial Public NotInheritable Class GSOnePoissonSM
                 Case 7 ' GSB 2-sided asymmetric
                     Dim GSRptLook(LookCount + 1) As GroupSequentialModule.LookType
                     Dim GSRptLook2(LookCount + 1) As GroupSequentialModule.LookType
-                    ConvertBoundsBE(LookCount + 1, 1.0, _lookTypes, GSRptLook)
-                    ConvertBoundsBFE(LookCount + 1, 1.0, _lookTypes, GSRptLook2)
+                    CopyLooks(LookCount + 1, 1.0, _lookTypes, GSRptLook)
+                    CopyFutilityLooks(LookCount + 1, 1.0, _lookTypes, GSRptLook2)
                     ReDim _groupSizes(_lookTypes(0).NumStages)
                     For _precisionDigits = 0 To _lookTypes(0).NumStages
                         _groupSizes(_precisionDigits) = 0
@@ -961,8 +961,8 @@ Partial Public NotInheritable Class GSOnePoissonSM
                 Case 8 'GSF
                     Dim GSRptLook(LookCount + 1) As GroupSequentialModule.LookType
                     Dim GSRptLook2(LookCount + 1) As GroupSequentialModule.LookType
-                    ConvertBoundsBE(LookCount + 1, 2.0, _lookTypes, GSRptLook)
-                    ConvertBoundsBFE(LookCount + 1, 2.0, _lookTypes, GSRptLook2)
+                    CopyLooks(LookCount + 1, 2.0, _lookTypes, GSRptLook)
+                    CopyFutilityLooks(LookCount + 1, 2.0, _lookTypes, GSRptLook2)
                     ReDim _groupSizes(_lookTypes(0).NumStages)
                     For _precisionDigits = 0 To _lookTypes(0).NumStages
                         _groupSizes(_precisionDigits) = 0
@@ -1012,10 +1012,10 @@ Partial Public NotInheritable Class GSOnePoissonSM
                     Dim GSRptLook2(LookCount + 1) As GroupSequentialModule.LookType
                     Dim GSRptLook3(LookCount + 1) As GroupSequentialModule.LookType
                     Dim GSRptLook4(LookCount + 1) As GroupSequentialModule.LookType
-                    ConvertBoundsBE(LookCount + 1, 2.0, _lookTypes, GSRptLook)
-                    ConvertBoundsBFE(LookCount + 1, 2.0, _lookTypes, GSRptLook2)
-                    ConvertBoundsBH(LookCount + 1, 2.0, _lookTypes, GSRptLook3)
-                    ConvertBoundsBFH(LookCount + 1, 2.0, _lookTypes, GSRptLook4)
+                    CopyLooks(LookCount + 1, 2.0, _lookTypes, GSRptLook)
+                    CopyFutilityLooks(LookCount + 1, 2.0, _lookTypes, GSRptLook2)
+                    CopyHarmLooks(LookCount + 1, 2.0, _lookTypes, GSRptLook3)
+                    CopyHarmFutilityLooks(LookCount + 1, 2.0, _lookTypes, GSRptLook4)
                     ReDim _groupSizes(_lookTypes(0).NumStages)
                     For _precisionDigits = 0 To _lookTypes(0).NumStages
                         _groupSizes(_precisionDigits) = 0

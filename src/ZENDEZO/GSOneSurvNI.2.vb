@@ -404,9 +404,9 @@ Partial Public NotInheritable Class GSOneSurvNI
                 ' The boundaries make a round trip: they are copied out to LookBE, tables are
                 ' applied there, and the results are copied back into Looks. The design delta's
                 ' bounds are then moved into BE for every look up to _tickCount.
-                ReDim LookBE(MaxStage + 1) : Call DesignBoundaries(MaxStage + 1, 1, Looks, LookBE)
+                ReDim LookBE(MaxStage + 1) : Call CopyLooks(MaxStage + 1, 1, Looks, LookBE)
                 Call PowerBoundaryTools.ApplySpendingTablesRepeat(LookBE, PanelForm)
-                Call DesignBoundaries(MaxStage + 1, 1, LookBE, Looks)
+                Call CopyLooks(MaxStage + 1, 1, LookBE, Looks)
                 For CurrentStage = 0 To _tickCount
                     For ImDel = 1 To Looks(CurrentStage).NumStages
                         Looks(CurrentStage).BE.LoBndZ(ImDel) = Looks(CurrentStage).Del(1).EffBndLow(ImDel) : Looks(CurrentStage).BE.HiBndZ(ImDel) = Looks(CurrentStage).Del(1).EffBndUp(ImDel)
@@ -415,9 +415,9 @@ Partial Public NotInheritable Class GSOneSurvNI
                 Next
 
             Case 2
-                ReDim LookBE(MaxStage + 1) : Call DesignBoundaries(MaxStage + 1, 1, Looks, LookBE)
+                ReDim LookBE(MaxStage + 1) : Call CopyLooks(MaxStage + 1, 1, Looks, LookBE)
                 Call PowerBoundaryTools.ApplySpendingTablesRepeat(LookBE, PanelForm)
-                Call DesignBoundaries(MaxStage + 1, 1, LookBE, Looks)
+                Call CopyLooks(MaxStage + 1, 1, LookBE, Looks)
                 For CurrentStage = 0 To _tickCount
                     For ImDel = 0 To Looks(CurrentStage).NumStages
                         Looks(CurrentStage).BE.LoBndZ(ImDel) = Looks(CurrentStage).Del(1).EffBndLow(ImDel) : Looks(CurrentStage).BH.LoBndZ(ImDel) = Looks(CurrentStage).Del(1).EffBndLow(ImDel)
@@ -430,7 +430,7 @@ Partial Public NotInheritable Class GSOneSurvNI
 
             Case 3
                 ReDim LookBE(MaxStage + 1) : ReDim LookBH(MaxStage + 1)
-                Call DesignEfficacyBounds(MaxStage + 1, 2, Looks, LookBE) : Call DesignHarmBounds(MaxStage + 1, 2, Looks, LookBH)
+                Call CopyLooks(MaxStage + 1, 2, Looks, LookBE) : Call CopyHarmLooks(MaxStage + 1, 2, Looks, LookBH)
                 Call PowerBoundaryTools.ApplySpendingTablesRepeat(LookBE, PanelForm) : Call PowerBoundaryTools.ApplySpendingTablesRepeat(LookBH, PanelForm)
                 ' Each look is replaced by a clone of the efficacy result, which overwrites
                 ' everything written to Looks before. The Hold fields restore the hypothesis and
@@ -482,7 +482,7 @@ Partial Public NotInheritable Class GSOneSurvNI
 
             Case 4
                 ReDim LookBE(MaxStage + 1) : ReDim LookBFE(MaxStage + 1)
-                Call DesignEfficacyBounds(MaxStage + 1, 1, Looks, LookBE) : Call DesignFutilityBounds(MaxStage + 1, 1, Looks, LookBFE)
+                Call CopyLooks(MaxStage + 1, 1, Looks, LookBE) : Call CopyFutilityLooks(MaxStage + 1, 1, Looks, LookBFE)
                 ReDim _panelIndexes(Looks(0).NumStages)
                 For _iterationCount = 0 To Looks(0).NumStages : _panelIndexes(_iterationCount) = 0 : Next
                 Call PowerBoundaryTools.ApplyDualSpendingTables(1, LookBE, LookBFE, _panelIndexes, PanelForm)
@@ -518,7 +518,7 @@ Partial Public NotInheritable Class GSOneSurvNI
 
             Case 5
                 ReDim LookBE(MaxStage + 1) : ReDim LookBFE(MaxStage + 1)
-                Call DesignEfficacyBounds(MaxStage + 1, 2, Looks, LookBE) : Call DesignFutilityBounds(MaxStage + 1, 2, Looks, LookBFE)
+                Call CopyLooks(MaxStage + 1, 2, Looks, LookBE) : Call CopyFutilityLooks(MaxStage + 1, 2, Looks, LookBFE)
                 ReDim _panelIndexes(Looks(0).NumStages)
                 For _iterationCount = 0 To Looks(0).NumStages : _panelIndexes(_iterationCount) = 0 : Next
                 ' When KeepOverlapped is 0, overlapping bounds are pushed apart. While an interim
@@ -563,8 +563,8 @@ Partial Public NotInheritable Class GSOneSurvNI
 
             Case 6
                 ReDim LookBE(MaxStage + 1) : ReDim LookBFE(MaxStage + 1) : ReDim LookBH(MaxStage + 1) : ReDim LookBFH(MaxStage + 1)
-                Call DesignEfficacyBounds(MaxStage + 1, 2, Looks, LookBE) : Call DesignFutilityBounds(MaxStage + 1, 2, Looks, LookBFE)
-                Call DesignHarmBounds(MaxStage + 1, 2, Looks, LookBH) : Call DesignFutilityHarmBounds(MaxStage + 1, 2, Looks, LookBFH)
+                Call CopyLooks(MaxStage + 1, 2, Looks, LookBE) : Call CopyFutilityLooks(MaxStage + 1, 2, Looks, LookBFE)
+                Call CopyHarmLooks(MaxStage + 1, 2, Looks, LookBH) : Call CopyHarmFutilityLooks(MaxStage + 1, 2, Looks, LookBFH)
                 ReDim _panelIndexes(Looks(0).NumStages)
                 For _iterationCount = 0 To Looks(0).NumStages : _panelIndexes(_iterationCount) = 0 : Next
                 ' This is the same crossing removal as the single-pair designs, but the efficacy
@@ -657,7 +657,7 @@ Partial Public NotInheritable Class GSOneSurvNI
 
             Case 7
                 ReDim LookBE(MaxStage + 1) : ReDim LookBFE(MaxStage + 1)
-                Call DesignEfficacyBounds(MaxStage + 1, 1, Looks, LookBE) : Call DesignFutilityBounds(MaxStage + 1, 1, Looks, LookBFE)
+                Call CopyLooks(MaxStage + 1, 1, Looks, LookBE) : Call CopyFutilityLooks(MaxStage + 1, 1, Looks, LookBFE)
                 ReDim _panelIndexes(Looks(0).NumStages)
                 For _iterationCount = 0 To Looks(0).NumStages : _panelIndexes(_iterationCount) = 0 : Next
                 ' The flow matches design 4 except for the Stage variant of the table routine.
@@ -688,7 +688,7 @@ Partial Public NotInheritable Class GSOneSurvNI
 
             Case 8
                 ReDim LookBE(MaxStage + 1) : ReDim LookBFE(MaxStage + 1)
-                Call DesignEfficacyBounds(MaxStage + 1, 2, Looks, LookBE) : Call DesignFutilityBounds(MaxStage + 1, 2, Looks, LookBFE)
+                Call CopyLooks(MaxStage + 1, 2, Looks, LookBE) : Call CopyFutilityLooks(MaxStage + 1, 2, Looks, LookBFE)
                 ReDim _panelIndexes(Looks(0).NumStages)
                 For _iterationCount = 0 To Looks(0).NumStages : _panelIndexes(_iterationCount) = 0 : Next
                 If LookBFE(0).BFE.KeepOverlapped = 0 Then
@@ -724,8 +724,8 @@ Partial Public NotInheritable Class GSOneSurvNI
 
             Case 9
                 ReDim LookBE(MaxStage + 1) : ReDim LookBFE(MaxStage + 1) : ReDim LookBH(MaxStage + 1) : ReDim LookBFH(MaxStage + 1)
-                Call DesignEfficacyBounds(MaxStage + 1, 2, Looks, LookBE) : Call DesignFutilityBounds(MaxStage + 1, 2, Looks, LookBFE)
-                Call DesignHarmBounds(MaxStage + 1, 2, Looks, LookBH) : Call DesignFutilityHarmBounds(MaxStage + 1, 2, Looks, LookBFH)
+                Call CopyLooks(MaxStage + 1, 2, Looks, LookBE) : Call CopyFutilityLooks(MaxStage + 1, 2, Looks, LookBFE)
+                Call CopyHarmLooks(MaxStage + 1, 2, Looks, LookBH) : Call CopyHarmFutilityLooks(MaxStage + 1, 2, Looks, LookBFH)
                 ReDim _panelIndexes(Looks(0).NumStages)
                 For _iterationCount = 0 To Looks(0).NumStages : _panelIndexes(_iterationCount) = 0 : Next
 

@@ -558,8 +558,8 @@ Partial Public NotInheritable Class GSTwoMeans
                 Dim BHCopy(_groupCount + 1) As GroupSequentialModule.LookType
                 ' The 2.0 factor is passed to the copies in designs 3, 5, 6, 8 and 9. Designs 1, 4
                 ' and 7 pass 1.0.
-                CpyLowtoLowOrig(_groupCount + 1, 2.0, _looks, BECopy)
-                CpyHightoHighOrig(_groupCount + 1, 2.0, _looks, BHCopy)
+                CopyLooks(_groupCount + 1, 2.0, _looks, BECopy)
+                CopyHarmLooks(_groupCount + 1, 2.0, _looks, BHCopy)
                 PowerBoundaryTools.ApplySpendingTablesRepeat(BECopy, _panel)
                 PowerBoundaryTools.ApplySpendingTablesRepeat(BHCopy, _panel)
                 ' Each entry is replaced by the efficacy copy, which holds the adjusted settings.
@@ -608,8 +608,8 @@ Partial Public NotInheritable Class GSTwoMeans
             Case 4
                 Dim BECopy(_groupCount + 1) As GroupSequentialModule.LookType
                 Dim BFECopy(_groupCount + 1) As GroupSequentialModule.LookType
-                CpyLowtoLowOrig(_groupCount + 1, 1.0, _looks, BECopy)
-                CpyLowtoHighOrig(_groupCount + 1, 1.0, _looks, BFECopy)
+                CopyLooks(_groupCount + 1, 1.0, _looks, BECopy)
+                CopyFutilityLooks(_groupCount + 1, 1.0, _looks, BFECopy)
                 ReDim ColumnWidths(_looks(0).NumStages)
                 For Precision = 0 To _looks(0).NumStages
                     ColumnWidths(Precision) = 0
@@ -651,8 +651,8 @@ Partial Public NotInheritable Class GSTwoMeans
             Case 5
                 Dim BECopy(_groupCount + 1) As GroupSequentialModule.LookType
                 Dim BFECopy(_groupCount + 1) As GroupSequentialModule.LookType
-                CpyLowtoLowOrig(_groupCount + 1, 2.0, _looks, BECopy)
-                CpyLowtoHighOrig(_groupCount + 1, 2.0, _looks, BFECopy)
+                CopyLooks(_groupCount + 1, 2.0, _looks, BECopy)
+                CopyFutilityLooks(_groupCount + 1, 2.0, _looks, BFECopy)
                 ReDim ColumnWidths(_looks(0).NumStages)
                 For Precision = 0 To _looks(0).NumStages
                     ColumnWidths(Precision) = 0
@@ -706,10 +706,10 @@ Partial Public NotInheritable Class GSTwoMeans
                 Dim BFECopy(_groupCount + 1) As GroupSequentialModule.LookType
                 Dim BHCopy(_groupCount + 1) As GroupSequentialModule.LookType
                 Dim BFHCopy(_groupCount + 1) As GroupSequentialModule.LookType
-                CpyLowtoLowOrig(_groupCount + 1, 2.0, _looks, BECopy)
-                CpyLowtoHighOrig(_groupCount + 1, 2.0, _looks, BFECopy)
-                CpyHightoHighOrig(_groupCount + 1, 2.0, _looks, BHCopy)
-                CpyHightoLowOrig(_groupCount + 1, 2.0, _looks, BFHCopy)
+                CopyLooks(_groupCount + 1, 2.0, _looks, BECopy)
+                CopyFutilityLooks(_groupCount + 1, 2.0, _looks, BFECopy)
+                CopyHarmLooks(_groupCount + 1, 2.0, _looks, BHCopy)
+                CopyHarmFutilityLooks(_groupCount + 1, 2.0, _looks, BFHCopy)
                 ReDim ColumnWidths(_looks(0).NumStages)
                 ' ColumnWidths gets one counter per stage, all starting at zero. The overlap loop
                 ' below raises a stage's counter and recomputes both tables, so the counters must
@@ -803,8 +803,8 @@ Partial Public NotInheritable Class GSTwoMeans
             Case 7
                 Dim BECopy(_groupCount + 1) As GroupSequentialModule.LookType
                 Dim BFECopy(_groupCount + 1) As GroupSequentialModule.LookType
-                CpyLowtoLowOrig(_groupCount + 1, 1.0, _looks, BECopy)
-                CpyLowtoHighOrig(_groupCount + 1, 1.0, _looks, BFECopy)
+                CopyLooks(_groupCount + 1, 1.0, _looks, BECopy)
+                CopyFutilityLooks(_groupCount + 1, 1.0, _looks, BFECopy)
                 ReDim ColumnWidths(_looks(0).NumStages)
                 For Precision = 0 To _looks(0).NumStages
                     ColumnWidths(Precision) = 0
@@ -843,8 +843,8 @@ Partial Public NotInheritable Class GSTwoMeans
             Case 8
                 Dim BECopy(_groupCount + 1) As GroupSequentialModule.LookType
                 Dim BFECopy(_groupCount + 1) As GroupSequentialModule.LookType
-                CpyLowtoLowOrig(_groupCount + 1, 2.0, _looks, BECopy)
-                CpyLowtoHighOrig(_groupCount + 1, 2.0, _looks, BFECopy)
+                CopyLooks(_groupCount + 1, 2.0, _looks, BECopy)
+                CopyFutilityLooks(_groupCount + 1, 2.0, _looks, BFECopy)
                 ReDim ColumnWidths(_looks(0).NumStages)
                 For Precision = 0 To _looks(0).NumStages
                     ColumnWidths(Precision) = 0
@@ -892,10 +892,10 @@ Partial Public NotInheritable Class GSTwoMeans
                 Dim BFECopy(_groupCount + 1) As GroupSequentialModule.LookType
                 Dim BHCopy(_groupCount + 1) As GroupSequentialModule.LookType
                 Dim BFHCopy(_groupCount + 1) As GroupSequentialModule.LookType
-                CpyLowtoLowOrig(_groupCount + 1, 2.0, _looks, BECopy)
-                CpyLowtoHighOrig(_groupCount + 1, 2.0, _looks, BFECopy)
-                CpyHightoHighOrig(_groupCount + 1, 2.0, _looks, BHCopy)
-                CpyHightoLowOrig(_groupCount + 1, 2.0, _looks, BFHCopy)
+                CopyLooks(_groupCount + 1, 2.0, _looks, BECopy)
+                CopyFutilityLooks(_groupCount + 1, 2.0, _looks, BFECopy)
+                CopyHarmLooks(_groupCount + 1, 2.0, _looks, BHCopy)
+                CopyHarmFutilityLooks(_groupCount + 1, 2.0, _looks, BFHCopy)
                 ReDim ColumnWidths(_looks(0).NumStages)
                 For Precision = 0 To _looks(0).NumStages
                     ColumnWidths(Precision) = 0

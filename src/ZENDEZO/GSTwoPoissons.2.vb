@@ -568,11 +568,11 @@ Partial Public NotInheritable Class GSTwoPoissons
 
             Case 1 '  X design
                 Dim SpFun(_lastIndex + 1) As GroupSequentialModule.LookType
-                Create_XDesignSpend(_lastIndex + 1, 1.0, _looks, SpFun)
+                CopyLooks(_lastIndex + 1, 1.0, _looks, SpFun)
                 PowerBoundaryTools.ApplySpendingTablesRepeat(SpFun, PanelForm)
                 ' Same builder called again with the two arrays swapped, so the computed SpFun
                 ' values flow back into _looks.
-                Create_XDesignSpend(_lastIndex + 1, 1.0, SpFun, _looks)
+                CopyLooks(_lastIndex + 1, 1.0, SpFun, _looks)
 
                 For _currentStage = 0 To Span
 
@@ -591,9 +591,9 @@ Partial Public NotInheritable Class GSTwoPoissons
             Case 2
 
                 Dim SpFun(_lastIndex + 1) As GroupSequentialModule.LookType
-                Create_XDesignSpend(_lastIndex + 1, 1.0, _looks, SpFun)
+                CopyLooks(_lastIndex + 1, 1.0, _looks, SpFun)
                 PowerBoundaryTools.ApplySpendingTablesRepeat(SpFun, PanelForm)
-                Create_XDesignSpend(_lastIndex + 1, 1.0, SpFun, _looks)
+                CopyLooks(_lastIndex + 1, 1.0, SpFun, _looks)
 
                 For _currentStage = 0 To Span
 
@@ -622,9 +622,9 @@ Partial Public NotInheritable Class GSTwoPoissons
                 Dim SpFun(_lastIndex + 1) As GroupSequentialModule.LookType
                 Dim SpFun2(_lastIndex + 1) As GroupSequentialModule.LookType
 
-                Create_2Delta1Spend(_lastIndex + 1, 2.0, _looks, SpFun)
+                CopyLooks(_lastIndex + 1, 2.0, _looks, SpFun)
 
-                Create_2Delta2Spend(_lastIndex + 1, 2.0, _looks, SpFun2)
+                CopyHarmLooks(_lastIndex + 1, 2.0, _looks, SpFun2)
 
                 PowerBoundaryTools.ApplySpendingTablesRepeat(SpFun, PanelForm)
                 PowerBoundaryTools.ApplySpendingTablesRepeat(SpFun2, PanelForm)
@@ -700,8 +700,8 @@ Partial Public NotInheritable Class GSTwoPoissons
 
                 Dim SpFun(_lastIndex + 1) As GroupSequentialModule.LookType
                 Dim SpFun2(_lastIndex + 1) As GroupSequentialModule.LookType
-                Create_2Delta1Spend(_lastIndex + 1, 1.0, _looks, SpFun)
-                Create_2Delta1SpendBFE(_lastIndex + 1, 1.0, _looks, SpFun2)
+                CopyLooks(_lastIndex + 1, 1.0, _looks, SpFun)
+                CopyFutilityLooks(_lastIndex + 1, 1.0, _looks, SpFun2)
                 ReDim Indices(_looks(0).NumStages)
                 For Index = 0 To _looks(0).NumStages
                     Indices(Index) = 0
@@ -773,9 +773,9 @@ Partial Public NotInheritable Class GSTwoPoissons
                 Dim SpFun(_lastIndex + 1) As GroupSequentialModule.LookType
                 Dim SpFun2(_lastIndex + 1) As GroupSequentialModule.LookType
 
-                Create_2Delta1Spend(_lastIndex + 1, 2.0, _looks, SpFun)
+                CopyLooks(_lastIndex + 1, 2.0, _looks, SpFun)
 
-                Create_2Delta1SpendBFE(_lastIndex + 1, 2.0, _looks, SpFun2)
+                CopyFutilityLooks(_lastIndex + 1, 2.0, _looks, SpFun2)
 
                 ReDim Indices(_looks(0).NumStages)
                 For Index = 0 To _looks(0).NumStages
@@ -847,13 +847,13 @@ Partial Public NotInheritable Class GSTwoPoissons
                 Dim SpFun3(_lastIndex + 1) As GroupSequentialModule.LookType
                 Dim SpFun4(_lastIndex + 1) As GroupSequentialModule.LookType
 
-                Create_2Delta1Spend(_lastIndex + 1, 2.0, _looks, SpFun)
+                CopyLooks(_lastIndex + 1, 2.0, _looks, SpFun)
 
-                Create_2Delta1SpendBFE(_lastIndex + 1, 2.0, _looks, SpFun2)
+                CopyFutilityLooks(_lastIndex + 1, 2.0, _looks, SpFun2)
 
-                Create_2Delta2Spend(_lastIndex + 1, 2.0, _looks, SpFun3)
+                CopyHarmLooks(_lastIndex + 1, 2.0, _looks, SpFun3)
 
-                Create_2Delta2SpendBFH(_lastIndex + 1, 2.0, _looks, SpFun4)
+                CopyHarmFutilityLooks(_lastIndex + 1, 2.0, _looks, SpFun4)
 
                 ReDim Indices(_looks(0).NumStages)
                 For Index = 0 To _looks(0).NumStages
@@ -997,9 +997,9 @@ Partial Public NotInheritable Class GSTwoPoissons
             Case 7
                 Dim SpFun(_lastIndex + 1) As GroupSequentialModule.LookType
                 Dim SpFun2(_lastIndex + 1) As GroupSequentialModule.LookType
-                Create_2Delta1Spend(_lastIndex + 1, 1.0, _looks, SpFun)
+                CopyLooks(_lastIndex + 1, 1.0, _looks, SpFun)
 
-                Create_2Delta1SpendBFE(_lastIndex + 1, 1.0, _looks, SpFun2)
+                CopyFutilityLooks(_lastIndex + 1, 1.0, _looks, SpFun2)
                 ReDim Indices(_looks(0).NumStages)
                 For Index = 0 To _looks(0).NumStages
                     Indices(Index) = 0
@@ -1064,9 +1064,9 @@ Partial Public NotInheritable Class GSTwoPoissons
             Case 8
                 Dim SpFun(_lastIndex + 1) As GroupSequentialModule.LookType
                 Dim SpFun2(_lastIndex + 1) As GroupSequentialModule.LookType
-                Create_2Delta1Spend(_lastIndex + 1, 2.0, _looks, SpFun)
+                CopyLooks(_lastIndex + 1, 2.0, _looks, SpFun)
 
-                Create_2Delta1SpendBFE(_lastIndex + 1, 2.0, _looks, SpFun2)
+                CopyFutilityLooks(_lastIndex + 1, 2.0, _looks, SpFun2)
 
                 ReDim Indices(_looks(0).NumStages)
                 For Index = 0 To _looks(0).NumStages
@@ -1133,13 +1133,13 @@ Partial Public NotInheritable Class GSTwoPoissons
                 Dim SpFun2(_lastIndex + 1) As GroupSequentialModule.LookType
                 Dim SpFun3(_lastIndex + 1) As GroupSequentialModule.LookType
                 Dim SpFun4(_lastIndex + 1) As GroupSequentialModule.LookType
-                Create_2Delta1Spend(_lastIndex + 1, 2.0, _looks, SpFun)
+                CopyLooks(_lastIndex + 1, 2.0, _looks, SpFun)
 
-                Create_2Delta1SpendBFE(_lastIndex + 1, 2.0, _looks, SpFun2)
+                CopyFutilityLooks(_lastIndex + 1, 2.0, _looks, SpFun2)
 
-                Create_2Delta2Spend(_lastIndex + 1, 2.0, _looks, SpFun3)
+                CopyHarmLooks(_lastIndex + 1, 2.0, _looks, SpFun3)
 
-                Create_2Delta2SpendBFH(_lastIndex + 1, 2.0, _looks, SpFun4)
+                CopyHarmFutilityLooks(_lastIndex + 1, 2.0, _looks, SpFun4)
 
                 ReDim Indices(_looks(0).NumStages)
                 For Index = 0 To _looks(0).NumStages

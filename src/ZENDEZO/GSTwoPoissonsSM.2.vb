@@ -574,9 +574,9 @@ Partial Public NotInheritable Class GSTwoPoissonsSM
                 ReDim LooksArrHold(_lookCount + 1)
                 ' Design 1 round-trips the looks through LooksArrHold: it solves into it, applies
                 ' the tables, then solves back into _looks before reading Del(1).
-                SolBesBF(_lookCount + 1, 1.0#, _looks, LooksArrHold)
+                CopyLooks(_lookCount + 1, 1.0#, _looks, LooksArrHold)
                 PowerBoundaryTools.ApplySpendingTablesRepeat(LooksArrHold, _panelForm)
-                SolBesBF(_lookCount + 1, 1.0#, LooksArrHold, _looks)
+                CopyLooks(_lookCount + 1, 1.0#, LooksArrHold, _looks)
                 For _currentStage = 0 To _tickCount
                     For i = 1 To _looks(_currentStage).NumStages
                         _looks(_currentStage).BE.LoBndZ(i) = _looks(_currentStage).Del(1).EffBndLow(i)
@@ -586,9 +586,9 @@ Partial Public NotInheritable Class GSTwoPoissonsSM
                 Next
             Case 2
                 ReDim LooksArrHold(_lookCount + 1)
-                SolBesBF(_lookCount + 1, 1.0#, _looks, LooksArrHold)
+                CopyLooks(_lookCount + 1, 1.0#, _looks, LooksArrHold)
                 PowerBoundaryTools.ApplySpendingTablesRepeat(LooksArrHold, _panelForm)
-                SolBesBF(_lookCount + 1, 1.0#, LooksArrHold, _looks)
+                CopyLooks(_lookCount + 1, 1.0#, LooksArrHold, _looks)
                 For _currentStage = 0 To _tickCount
                     ' This loop starts at index 0, unlike the other designs, so look 0 is also
                     ' written.
@@ -605,8 +605,8 @@ Partial Public NotInheritable Class GSTwoPoissonsSM
             Case 3
                 ReDim LooksArrHold(_lookCount + 1)
                 ReDim LooksArrHoldL(_lookCount + 1)
-                SolBesAW2S(_lookCount + 1, 2.0, _looks, LooksArrHold)
-                SolBesAW2SLower(_lookCount + 1, 2.0, _looks, LooksArrHoldL)
+                CopyLooks(_lookCount + 1, 2.0, _looks, LooksArrHold)
+                CopyHarmLooks(_lookCount + 1, 2.0, _looks, LooksArrHoldL)
                 PowerBoundaryTools.ApplySpendingTablesRepeat(LooksArrHold, _panelForm)
                 PowerBoundaryTools.ApplySpendingTablesRepeat(LooksArrHoldL, _panelForm)
                 For i = 0 To _lookCount + 1
@@ -656,8 +656,8 @@ Partial Public NotInheritable Class GSTwoPoissonsSM
             Case 4
                 ReDim LooksArrHold(_lookCount + 1)
                 ReDim LooksArrHoldB(_lookCount + 1)
-                SolBesAW2S(_lookCount + 1, 1.0, _looks, LooksArrHold)
-                SolBesAW1S(_lookCount + 1, 1.0, _looks, LooksArrHoldB)
+                CopyLooks(_lookCount + 1, 1.0, _looks, LooksArrHold)
+                CopyFutilityLooks(_lookCount + 1, 1.0, _looks, LooksArrHoldB)
                 ReDim _stageIndices(_looks(0).NumStages)
                 For _selectedModelIndex = 0 To _looks(0).NumStages
                     _stageIndices(_selectedModelIndex) = 0
@@ -696,8 +696,8 @@ Partial Public NotInheritable Class GSTwoPoissonsSM
             Case 5
                 ReDim LooksArrHold(_lookCount + 1)
                 ReDim LooksArrHoldB(_lookCount + 1)
-                SolBesAW2S(_lookCount + 1, 2.0, _looks, LooksArrHold)
-                SolBesAW1S(_lookCount + 1, 2.0, _looks, LooksArrHoldB)
+                CopyLooks(_lookCount + 1, 2.0, _looks, LooksArrHold)
+                CopyFutilityLooks(_lookCount + 1, 2.0, _looks, LooksArrHoldB)
                 ReDim _stageIndices(_looks(0).NumStages)
                 For _selectedModelIndex = 0 To _looks(0).NumStages
                     _stageIndices(_selectedModelIndex) = 0
@@ -749,10 +749,10 @@ Partial Public NotInheritable Class GSTwoPoissonsSM
                 ReDim LooksArrHoldB(_lookCount + 1)
                 ReDim LooksArrHoldL(_lookCount + 1)
                 ReDim LooksArrHoldLB(_lookCount + 1)
-                SolBesAW2S(_lookCount + 1, 2.0, _looks, LooksArrHold)
-                SolBesAW1S(_lookCount + 1, 2.0, _looks, LooksArrHoldB)
-                SolBesAW2SLower(_lookCount + 1, 2.0, _looks, LooksArrHoldL)
-                SolBesAW1SLower(_lookCount + 1, 2.0, _looks, LooksArrHoldLB)
+                CopyLooks(_lookCount + 1, 2.0, _looks, LooksArrHold)
+                CopyFutilityLooks(_lookCount + 1, 2.0, _looks, LooksArrHoldB)
+                CopyHarmLooks(_lookCount + 1, 2.0, _looks, LooksArrHoldL)
+                CopyHarmFutilityLooks(_lookCount + 1, 2.0, _looks, LooksArrHoldLB)
                 ReDim _stageIndices(_looks(0).NumStages)
                 For _selectedModelIndex = 0 To _looks(0).NumStages
                     _stageIndices(_selectedModelIndex) = 0
@@ -840,8 +840,8 @@ Partial Public NotInheritable Class GSTwoPoissonsSM
             Case 7
                 ReDim LooksArrHold(_lookCount + 1)
                 ReDim LooksArrHoldB(_lookCount + 1)
-                SolBesAW2S(_lookCount + 1, 1.0, _looks, LooksArrHold)
-                SolBesAW1S(_lookCount + 1, 1.0, _looks, LooksArrHoldB)
+                CopyLooks(_lookCount + 1, 1.0, _looks, LooksArrHold)
+                CopyFutilityLooks(_lookCount + 1, 1.0, _looks, LooksArrHoldB)
                 ReDim _stageIndices(_looks(0).NumStages)
                 For _selectedModelIndex = 0 To _looks(0).NumStages
                     _stageIndices(_selectedModelIndex) = 0
@@ -879,8 +879,8 @@ Partial Public NotInheritable Class GSTwoPoissonsSM
             Case 8
                 ReDim LooksArrHold(_lookCount + 1)
                 ReDim LooksArrHoldB(_lookCount + 1)
-                SolBesAW2S(_lookCount + 1, 2.0, _looks, LooksArrHold)
-                SolBesAW1S(_lookCount + 1, 2.0, _looks, LooksArrHoldB)
+                CopyLooks(_lookCount + 1, 2.0, _looks, LooksArrHold)
+                CopyFutilityLooks(_lookCount + 1, 2.0, _looks, LooksArrHoldB)
                 ReDim _stageIndices(_looks(0).NumStages)
                 For _selectedModelIndex = 0 To _looks(0).NumStages
                     _stageIndices(_selectedModelIndex) = 0
@@ -926,10 +926,10 @@ Partial Public NotInheritable Class GSTwoPoissonsSM
                 ReDim LooksArrHoldB(_lookCount + 1)
                 ReDim LooksArrHoldL(_lookCount + 1)
                 ReDim LooksArrHoldLB(_lookCount + 1)
-                SolBesAW2S(_lookCount + 1, 2.0, _looks, LooksArrHold)
-                SolBesAW1S(_lookCount + 1, 2.0, _looks, LooksArrHoldB)
-                SolBesAW2SLower(_lookCount + 1, 2.0, _looks, LooksArrHoldL)
-                SolBesAW1SLower(_lookCount + 1, 2.0, _looks, LooksArrHoldLB)
+                CopyLooks(_lookCount + 1, 2.0, _looks, LooksArrHold)
+                CopyFutilityLooks(_lookCount + 1, 2.0, _looks, LooksArrHoldB)
+                CopyHarmLooks(_lookCount + 1, 2.0, _looks, LooksArrHoldL)
+                CopyHarmFutilityLooks(_lookCount + 1, 2.0, _looks, LooksArrHoldLB)
                 ReDim _stageIndices(_looks(0).NumStages)
                 For _selectedModelIndex = 0 To _looks(0).NumStages
                     _stageIndices(_selectedModelIndex) = 0

@@ -616,9 +616,9 @@ Namespace ZENDEZO
                     ReDim LookV1(Size + 1)
                     ' The looks are copied out, the spending tables are applied to the copy, and
                     ' the copy is written back.
-                    Call GSNX2LookCopy(Size + 1, 1, _looks, LookV1)
+                    Call CopyLooks(Size + 1, 1, _looks, LookV1)
                     Call PowerBoundaryTools.ApplySpendingTablesRepeat(LookV1, PanelForm)
-                    Call GSNX2LookCopy(Size + 1, 1, LookV1, _looks)
+                    Call CopyLooks(Size + 1, 1, LookV1, _looks)
 
                     For _stageIndex = 0 To _rightMargin
                         For j = 1 To _looks(_stageIndex).NumStages
@@ -630,9 +630,9 @@ Namespace ZENDEZO
 
                 Case 2
                     ReDim LookV1(Size + 1)
-                    Call GSNX2LookCopy(Size + 1, 1, _looks, LookV1)
+                    Call CopyLooks(Size + 1, 1, _looks, LookV1)
                     Call PowerBoundaryTools.ApplySpendingTablesRepeat(LookV1, PanelForm)
-                    Call GSNX2LookCopy(Size + 1, 1, LookV1, _looks)
+                    Call CopyLooks(Size + 1, 1, LookV1, _looks)
 
                     For _stageIndex = 0 To _rightMargin
                         ' Only this design fills index 0 as well as 1 to NumStages.
