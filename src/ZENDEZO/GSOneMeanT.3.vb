@@ -57,37 +57,37 @@ Partial Public NotInheritable Class GSOneMeanT
 
     Select Case _looks(0).GSDesign
       Case 1
-        SearchHistEst(0, row, index)
+        WriteBoundaryReport(0, row, index)
       Case 2
-        SearchHistEst(0, row, index)
+        WriteBoundaryReport(0, row, index)
       Case 3
         If _outputMode = 0 Then
-          SearchHistEst(1, row, index)
-          SearchHistEst(2, row, index)
+          WriteBoundaryReport(1, row, index)
+          WriteBoundaryReport(2, row, index)
         Else
-          SearchHistEst(1, row, index)
+          WriteBoundaryReport(1, row, index)
         End If
       Case 4
-        SearchHistEst(0, row, index)
+        WriteBoundaryReport(0, row, index)
       Case 5
-        SearchHistEst(0, row, index)
+        WriteBoundaryReport(0, row, index)
       Case 6
         If _outputMode = 0 Then
-          SearchHistEst(1, row, index)
-          SearchHistEst(2, row, index)
+          WriteBoundaryReport(1, row, index)
+          WriteBoundaryReport(2, row, index)
         Else
-          SearchHistEst(1, row, index)
+          WriteBoundaryReport(1, row, index)
         End If
       Case 7
-        SearchHistEst(0, row, index)
+        WriteBoundaryReport(0, row, index)
       Case 8
-        SearchHistEst(0, row, index)
+        WriteBoundaryReport(0, row, index)
       Case 9
         If _outputMode = 0 Then
-          SearchHistEst(1, row, index)
-          SearchHistEst(2, row, index)
+          WriteBoundaryReport(1, row, index)
+          WriteBoundaryReport(2, row, index)
         Else
-          SearchHistEst(1, row, index)
+          WriteBoundaryReport(1, row, index)
         End If
     End Select
   End Sub

@@ -56,37 +56,37 @@ Namespace ZENDEZO
     Private Sub ComputeLowerBounds(ByVal ps As Integer, ByRef ff As Integer)
       Select Case Me._looks(0).GSDesign
         Case 1
-          Call Me.WriteLowerSpendingReport(0, ps, ff)
+          Call Me.WriteSpendingReport(0, ps, ff)
         Case 2
-          Call Me.WriteLowerSpendingReport(0, ps, ff)
+          Call Me.WriteSpendingReport(0, ps, ff)
         Case 3
           If Me._printMode = 0 Then
-            Call Me.WriteLowerSpendingReport(1, ps, ff)
-            Call Me.WriteLowerSpendingReport(2, ps, ff)
+            Call Me.WriteSpendingReport(1, ps, ff)
+            Call Me.WriteSpendingReport(2, ps, ff)
           Else
-            Call Me.WriteLowerSpendingReport(1, ps, ff)
+            Call Me.WriteSpendingReport(1, ps, ff)
           End If
         Case 4
-          Call Me.WriteLowerSpendingReport(0, ps, ff)
+          Call Me.WriteSpendingReport(0, ps, ff)
         Case 5
-          Call Me.WriteLowerSpendingReport(0, ps, ff)
+          Call Me.WriteSpendingReport(0, ps, ff)
         Case 6
           If Me._printMode = 0 Then
-            Call Me.WriteLowerSpendingReport(1, ps, ff)
-            Call Me.WriteLowerSpendingReport(2, ps, ff)
+            Call Me.WriteSpendingReport(1, ps, ff)
+            Call Me.WriteSpendingReport(2, ps, ff)
           Else
-            Call Me.WriteLowerSpendingReport(1, ps, ff)
+            Call Me.WriteSpendingReport(1, ps, ff)
           End If
         Case 7
-          Call Me.WriteLowerSpendingReport(0, ps, ff)
+          Call Me.WriteSpendingReport(0, ps, ff)
         Case 8
-          Call Me.WriteLowerSpendingReport(0, ps, ff)
+          Call Me.WriteSpendingReport(0, ps, ff)
         Case 9
           If Me._printMode = 0 Then
-            Call Me.WriteLowerSpendingReport(1, ps, ff)
-            Call Me.WriteLowerSpendingReport(2, ps, ff)
+            Call Me.WriteSpendingReport(1, ps, ff)
+            Call Me.WriteSpendingReport(2, ps, ff)
           Else
-            Call Me.WriteLowerSpendingReport(1, ps, ff)
+            Call Me.WriteSpendingReport(1, ps, ff)
           End If
       End Select
     End Sub

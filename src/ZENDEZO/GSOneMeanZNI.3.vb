@@ -52,37 +52,37 @@ Partial Public NotInheritable Class GSOneMeanZNI
     Private Sub ComputeLowerBounds(ByVal c As Integer, ByRef r As Integer)
         Select Case Looks(0).GSDesign
             Case 1
-                sPutLine(0, c, r)
+                WriteSpendingTable(0, c, r)
             Case 2
-                sPutLine(0, c, r)
+                WriteSpendingTable(0, c, r)
             Case 3
                 If (SkipSummary = 0) Then
-                    sPutLine(1, c, r)
-                    sPutLine(2, c, r)
+                    WriteSpendingTable(1, c, r)
+                    WriteSpendingTable(2, c, r)
                 Else
-                    sPutLine(1, c, r)
+                    WriteSpendingTable(1, c, r)
                 End If
             Case 4
-                sPutLine(0, c, r)
+                WriteSpendingTable(0, c, r)
             Case 5
-                sPutLine(0, c, r)
+                WriteSpendingTable(0, c, r)
             Case 6
                 If (SkipSummary = 0) Then
-                    sPutLine(1, c, r)
-                    sPutLine(2, c, r)
+                    WriteSpendingTable(1, c, r)
+                    WriteSpendingTable(2, c, r)
                 Else
-                    sPutLine(1, c, r)
+                    WriteSpendingTable(1, c, r)
                 End If
             Case 7
-                sPutLine(0, c, r)
+                WriteSpendingTable(0, c, r)
             Case 8
-                sPutLine(0, c, r)
+                WriteSpendingTable(0, c, r)
             Case 9
                 If (SkipSummary = 0) Then
-                    sPutLine(1, c, r)
-                    sPutLine(2, c, r)
+                    WriteSpendingTable(1, c, r)
+                    WriteSpendingTable(2, c, r)
                 Else
-                    sPutLine(1, c, r)
+                    WriteSpendingTable(1, c, r)
                 End If
         End Select
     End Sub

@@ -57,37 +57,37 @@ Partial Public NotInheritable Class GSOneMeanZSM
     Private Sub SetLowerBoundaries(ByVal TestN As Integer, ByRef iout As Integer)
         Select Case Looks(0).GSDesign
             Case 1
-                SSPPa(0, TestN, iout)
+                WriteSpendingTable(0, TestN, iout)
             Case 2
-                SSPPa(0, TestN, iout)
+                WriteSpendingTable(0, TestN, iout)
             Case 3
                 If ReportMode = 0 Then
-                    SSPPa(1, TestN, iout)
-                    SSPPa(2, TestN, iout)
+                    WriteSpendingTable(1, TestN, iout)
+                    WriteSpendingTable(2, TestN, iout)
                 Else
-                    SSPPa(1, TestN, iout)
+                    WriteSpendingTable(1, TestN, iout)
                 End If
             Case 4
-                SSPPa(0, TestN, iout)
+                WriteSpendingTable(0, TestN, iout)
             Case 5
-                SSPPa(0, TestN, iout)
+                WriteSpendingTable(0, TestN, iout)
             Case 6
                 If ReportMode = 0 Then
-                    SSPPa(1, TestN, iout)
-                    SSPPa(2, TestN, iout)
+                    WriteSpendingTable(1, TestN, iout)
+                    WriteSpendingTable(2, TestN, iout)
                 Else
-                    SSPPa(1, TestN, iout)
+                    WriteSpendingTable(1, TestN, iout)
                 End If
             Case 7
-                SSPPa(0, TestN, iout)
+                WriteSpendingTable(0, TestN, iout)
             Case 8
-                SSPPa(0, TestN, iout)
+                WriteSpendingTable(0, TestN, iout)
             Case 9
                 If ReportMode = 0 Then
-                    SSPPa(1, TestN, iout)
-                    SSPPa(2, TestN, iout)
+                    WriteSpendingTable(1, TestN, iout)
+                    WriteSpendingTable(2, TestN, iout)
                 Else
-                    SSPPa(1, TestN, iout)
+                    WriteSpendingTable(1, TestN, iout)
                 End If
         End Select
     End Sub

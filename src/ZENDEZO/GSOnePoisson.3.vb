@@ -61,40 +61,40 @@ Partial Public NotInheritable Class GSOnePoisson
         Dim i As Integer
         Select Case Looks(0).GSDesign
             Case 1        'OF
-                CheckBoundary(0, n, rc)
+                FillSpendingTable(0, n, rc)
             Case 2        'P
-                CheckBoundary(0, n, rc)
+                FillSpendingTable(0, n, rc)
             Case 3        'PK
                 If Mode = 0 Then
                     For i = 1 To 2
-                        CheckBoundary(i, n, rc)
+                        FillSpendingTable(i, n, rc)
                     Next i
                 Else
-                    CheckBoundary(1, n, rc)
+                    FillSpendingTable(1, n, rc)
                 End If
             Case 4        'EX
-                CheckBoundary(0, n, rc)
+                FillSpendingTable(0, n, rc)
             Case 5        'EXL
-                CheckBoundary(0, n, rc)
+                FillSpendingTable(0, n, rc)
             Case 6        'EXPK
                 If Mode = 0 Then
                     For i = 1 To 2
-                        CheckBoundary(i, n, rc)
+                        FillSpendingTable(i, n, rc)
                     Next i
                 Else
-                    CheckBoundary(1, n, rc)
+                    FillSpendingTable(1, n, rc)
                 End If
             Case 7        'HSD
-                CheckBoundary(0, n, rc)
+                FillSpendingTable(0, n, rc)
             Case 8        'WT
-                CheckBoundary(0, n, rc)
+                FillSpendingTable(0, n, rc)
             Case 9        'WTPK
                 If Mode = 0 Then
                     For i = 1 To 2
-                        CheckBoundary(i, n, rc)
+                        FillSpendingTable(i, n, rc)
                     Next i
                 Else
-                    CheckBoundary(1, n, rc)
+                    FillSpendingTable(1, n, rc)
                 End If
         End Select
     End Sub

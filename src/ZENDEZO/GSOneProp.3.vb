@@ -74,40 +74,40 @@ Partial Public NotInheritable Class GSOneProp
         With Me
             Select Case ._looks(0).GSDesign
                 Case 1
-                    Call WriteSpentReportLite(0, position, lineCount)
+                    Call WriteSpentReport(0, position, lineCount)
                 Case 2
-                    Call WriteSpentReportLite(0, position, lineCount)
+                    Call WriteSpentReport(0, position, lineCount)
                 Case 3
                     If ._mode = 0 Then
-                        Call WriteSpentReportLite(1, position, lineCount)
-                        Call WriteSpentReportLite(2, position, lineCount)
+                        Call WriteSpentReport(1, position, lineCount)
+                        Call WriteSpentReport(2, position, lineCount)
                     Else
-                        Call WriteSpentReportLite(1, position, lineCount)
+                        Call WriteSpentReport(1, position, lineCount)
                     End If
                 Case 4
-                    Call WriteSpentReportLite(0, position, lineCount)
+                    Call WriteSpentReport(0, position, lineCount)
                 Case 5
-                    Call WriteSpentReportLite(0, position, lineCount)
+                    Call WriteSpentReport(0, position, lineCount)
                 Case 6
                     If ._mode = 0 Then
-                        Call WriteSpentReportLite(1, position, lineCount)
-                        Call WriteSpentReportLite(2, position, lineCount)
+                        Call WriteSpentReport(1, position, lineCount)
+                        Call WriteSpentReport(2, position, lineCount)
                     Else
-                        Call WriteSpentReportLite(1, position, lineCount)
+                        Call WriteSpentReport(1, position, lineCount)
                     End If
 
                 Case 7
-                    Call WriteSpentReportLite(0, position, lineCount)
+                    Call WriteSpentReport(0, position, lineCount)
 
                 Case 8
-                    Call WriteSpentReportLite(0, position, lineCount)
+                    Call WriteSpentReport(0, position, lineCount)
 
                 Case 9
                     If ._mode = 0 Then
-                        Call WriteSpentReportLite(1, position, lineCount)
-                        Call WriteSpentReportLite(2, position, lineCount)
+                        Call WriteSpentReport(1, position, lineCount)
+                        Call WriteSpentReport(2, position, lineCount)
                     Else
-                        Call WriteSpentReportLite(1, position, lineCount)
+                        Call WriteSpentReport(1, position, lineCount)
                     End If
             End Select
         End With
