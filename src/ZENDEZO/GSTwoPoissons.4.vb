@@ -18,12 +18,12 @@ Partial Public NotInheritable Class GSTwoPoissons
 		i = 1
 
 		' Header Info
-		AutoReportModule.SetReportTitleOnly(HeRep(3, 0), 0, ReportSheet)
+		AutoReportModule.SetReportTitleOnly(StringTable.ReadString(680020), 0, ReportSheet)
 		Dim j() As String = {StringTable.ReadString(449243), StringTable.ReadString(294819)}
 		AutoReportModule.Invoke(j(0), 0, j(1), 0, ReportSheet)
 		' Design-wide settings such as the stage count, design code, boundaries and hypothesis
 		' text are always read from the first look, whatever StageNum is.
-		AutoReportModule.AppendValues(HeRep(4, 0), 0, _looks(0).NumStages.ToString, 0, ReportSheet, "", 0)
+		AutoReportModule.AppendValues(StringTable.ReadString(1118192), 0, _looks(0).NumStages.ToString, 0, ReportSheet, "", 0)
 
 		' Each design code reports only its own boundaries: 1 and 2 use BE; 3 uses BE and BH; 4
 		' and 5 use BE and BFE; 6 uses all four; 7 and 8 use BFE; 9 uses BFE and BFH. A
@@ -32,44 +32,44 @@ Partial Public NotInheritable Class GSTwoPoissons
 		Select Case _looks(0).GSDesign
 			Case 1
 				If _looks(0).BE.NumSkipped > 0 Then
-					AutoReportModule.AppendValues(HeRep(5, 0), 0, _panelObjects(58).V(0), 0, ReportSheet, "", 0)
+					AutoReportModule.AppendValues(StringTable.ReadString(1118261), 0, _panelObjects(58).V(0), 0, ReportSheet, "", 0)
 				End If
 			Case 2
 				If _looks(0).BE.NumSkipped > 0 Then
-					AutoReportModule.AppendValues(HeRep(5, 0), 0, _panelObjects(58).V(0), 0, ReportSheet, "", 0)
+					AutoReportModule.AppendValues(StringTable.ReadString(1118261), 0, _panelObjects(58).V(0), 0, ReportSheet, "", 0)
 				End If
 			Case 3
 				If _looks(0).BE.NumSkipped > 0 Then
-					AutoReportModule.AppendValues(HeRep(6, 0), 0, _panelObjects(58).V(0), 0, ReportSheet, "", 0)
+					AutoReportModule.AppendValues(StringTable.ReadString(1118314), 0, _panelObjects(58).V(0), 0, ReportSheet, "", 0)
 				End If
 
 				If _looks(0).BH.NumSkipped > 0 Then
-					AutoReportModule.AppendValues(HeRep(7, 0), 0, _panelObjects(59).V(0), 0, ReportSheet, "", 0)
+					AutoReportModule.AppendValues(StringTable.ReadString(1118371), 0, _panelObjects(59).V(0), 0, ReportSheet, "", 0)
 				End If
 			Case 4
 				If _looks(0).BE.NumSkipped > 0 Then
-					AutoReportModule.AppendValues(HeRep(5, 0), 0, _panelObjects(58).V(0), 0, ReportSheet, "", 0)
+					AutoReportModule.AppendValues(StringTable.ReadString(1118261), 0, _panelObjects(58).V(0), 0, ReportSheet, "", 0)
 				End If
 
 				If _looks(0).BFE.NumSkipped > 0 Then
-					AutoReportModule.AppendValues(HeRep(8, 0), 0, _panelObjects(60).V(0), 0, ReportSheet, "", 0)
+					AutoReportModule.AppendValues(StringTable.ReadString(1118428), 0, _panelObjects(60).V(0), 0, ReportSheet, "", 0)
 				End If
 			Case 5
 				If _looks(0).BE.NumSkipped > 0 Then
-					AutoReportModule.AppendValues(HeRep(5, 0), 0, _panelObjects(58).V(0), 0, ReportSheet, "", 0)
+					AutoReportModule.AppendValues(StringTable.ReadString(1118261), 0, _panelObjects(58).V(0), 0, ReportSheet, "", 0)
 				End If
 
 				If _looks(0).BFE.NumSkipped > 0 Then
-					AutoReportModule.AppendValues(HeRep(8, 0), 0, _panelObjects(60).V(0), 0, ReportSheet, "", 0)
+					AutoReportModule.AppendValues(StringTable.ReadString(1118428), 0, _panelObjects(60).V(0), 0, ReportSheet, "", 0)
 				End If
 
 			Case 6
 				If _looks(0).BE.NumSkipped > 0 Then
-					AutoReportModule.AppendValues(HeRep(6, 0), 0, _panelObjects(58).V(0), 0, ReportSheet, "", 0)
+					AutoReportModule.AppendValues(StringTable.ReadString(1118314), 0, _panelObjects(58).V(0), 0, ReportSheet, "", 0)
 				End If
 
 				If _looks(0).BH.NumSkipped > 0 Then
-					AutoReportModule.AppendValues(HeRep(7, 0), 0, _panelObjects(59).V(0), 0, ReportSheet, "", 0)
+					AutoReportModule.AppendValues(StringTable.ReadString(1118371), 0, _panelObjects(59).V(0), 0, ReportSheet, "", 0)
 				End If
 
 				If _looks(0).BFE.NumSkipped > 0 Then
@@ -77,17 +77,17 @@ Partial Public NotInheritable Class GSTwoPoissons
 				End If
 
 				If _looks(0).BFH.NumSkipped > 0 Then
-					AutoReportModule.AppendValues(HeRep(9, 0), 0, _panelObjects(61).V(0), 0, ReportSheet, "", 0)
+					AutoReportModule.AppendValues(StringTable.ReadString(1118538), 0, _panelObjects(61).V(0), 0, ReportSheet, "", 0)
 				End If
 
 			Case 7
 				If _looks(0).BFE.NumSkipped > 0 Then
-					AutoReportModule.AppendValues(HeRep(8, 0), 0, _panelObjects(60).V(0), 0, ReportSheet, "", 0)
+					AutoReportModule.AppendValues(StringTable.ReadString(1118428), 0, _panelObjects(60).V(0), 0, ReportSheet, "", 0)
 				End If
 
 			Case 8
 				If _looks(0).BFE.NumSkipped > 0 Then
-					AutoReportModule.AppendValues(HeRep(8, 0), 0, _panelObjects(60).V(0), 0, ReportSheet, "", 0)
+					AutoReportModule.AppendValues(StringTable.ReadString(1118428), 0, _panelObjects(60).V(0), 0, ReportSheet, "", 0)
 				End If
 			Case 9
 				If _looks(0).BFE.NumSkipped > 0 Then
@@ -95,44 +95,44 @@ Partial Public NotInheritable Class GSTwoPoissons
 				End If
 
 				If _looks(0).BFH.NumSkipped > 0 Then
-					AutoReportModule.AppendValues(HeRep(9, 0), 0, _panelObjects(61).V(0), 0, ReportSheet, "", 0)
+					AutoReportModule.AppendValues(StringTable.ReadString(1118538), 0, _panelObjects(61).V(0), 0, ReportSheet, "", 0)
 				End If
 
 		End Select
 
 
-		AutoReportModule.AppendValues(HeRep(10, 0), 0, StageNum.ToString, 0, ReportSheet, "", 0)
+		AutoReportModule.AppendValues(StringTable.ReadString(1118595), 0, StageNum.ToString, 0, ReportSheet, "", 0)
 
-		AutoReportModule.AppendValues(HeRep(11, 0), 0, _looks(0).AltHypoStr, 0, ReportSheet, "", 0)
+		AutoReportModule.AppendValues(StringTable.ReadString(1118624), 0, _looks(0).AltHypoStr, 0, ReportSheet, "", 0)
 		' When output is suppressed, the boundary names are replaced by one fixed two-sided test
 		' row.
 		If SuppressOutput = 0 Then
 			Select Case _looks(0).GSDesign
 				Case 1
-					AutoReportModule.AppendValues(HeRep(12, 0), 0, _looks(0).BE.Name, 0, ReportSheet, "", 0)
+					AutoReportModule.AppendValues(StringTable.ReadString(792413), 0, _looks(0).BE.Name, 0, ReportSheet, "", 0)
 				Case 2
-					AutoReportModule.AppendValues(HeRep(12, 0), 0, _looks(0).BE.Name, 0, ReportSheet, "", 0)
+					AutoReportModule.AppendValues(StringTable.ReadString(792413), 0, _looks(0).BE.Name, 0, ReportSheet, "", 0)
 				Case 3
-					AutoReportModule.AppendValues(HeRep(13, 0), 0, _looks(0).BE.Name, 0, ReportSheet, "", 0)
-					AutoReportModule.AppendValues(HeRep(14, 0), 0, _looks(0).BH.Name, 0, ReportSheet, "", 0)
+					AutoReportModule.AppendValues(StringTable.ReadString(1118743), 0, _looks(0).BE.Name, 0, ReportSheet, "", 0)
+					AutoReportModule.AppendValues(StringTable.ReadString(1118818), 0, _looks(0).BH.Name, 0, ReportSheet, "", 0)
 				Case 4
-					AutoReportModule.AppendValues(HeRep(12, 0), 0, _looks(0).BE.Name, 0, ReportSheet, "", 0)
-					AutoReportModule.AppendValues(HeRep(15, 0), 0, _looks(0).BFE.Name, 0, ReportSheet, "", 0)
+					AutoReportModule.AppendValues(StringTable.ReadString(792413), 0, _looks(0).BE.Name, 0, ReportSheet, "", 0)
+					AutoReportModule.AppendValues(StringTable.ReadString(793378), 0, _looks(0).BFE.Name, 0, ReportSheet, "", 0)
 				Case 5
-					AutoReportModule.AppendValues(HeRep(12, 0), 0, _looks(0).BE.Name, 0, ReportSheet, "", 0)
-					AutoReportModule.AppendValues(HeRep(15, 0), 0, _looks(0).BFE.Name, 0, ReportSheet, "", 0)
+					AutoReportModule.AppendValues(StringTable.ReadString(792413), 0, _looks(0).BE.Name, 0, ReportSheet, "", 0)
+					AutoReportModule.AppendValues(StringTable.ReadString(793378), 0, _looks(0).BFE.Name, 0, ReportSheet, "", 0)
 				Case 6
-					AutoReportModule.AppendValues(HeRep(13, 0), 0, _looks(0).BE.Name, 0, ReportSheet, "", 0)
-					AutoReportModule.AppendValues(HeRep(16, 0), 0, _looks(0).BFE.Name, 0, ReportSheet, "", 0)
-					AutoReportModule.AppendValues(HeRep(14, 0), 0, _looks(0).BH.Name, 0, ReportSheet, "", 0)
-					AutoReportModule.AppendValues(HeRep(17, 0), 0, _looks(0).BFH.Name, 0, ReportSheet, "", 0)
+					AutoReportModule.AppendValues(StringTable.ReadString(1118743), 0, _looks(0).BE.Name, 0, ReportSheet, "", 0)
+					AutoReportModule.AppendValues(StringTable.ReadString(1118893), 0, _looks(0).BFE.Name, 0, ReportSheet, "", 0)
+					AutoReportModule.AppendValues(StringTable.ReadString(1118818), 0, _looks(0).BH.Name, 0, ReportSheet, "", 0)
+					AutoReportModule.AppendValues(StringTable.ReadString(1118966), 0, _looks(0).BFH.Name, 0, ReportSheet, "", 0)
 				Case 7
-					AutoReportModule.AppendValues(HeRep(15, 0), 0, _looks(0).BFE.Name, 0, ReportSheet, "", 0)
+					AutoReportModule.AppendValues(StringTable.ReadString(793378), 0, _looks(0).BFE.Name, 0, ReportSheet, "", 0)
 				Case 8
-					AutoReportModule.AppendValues(HeRep(15, 0), 0, _looks(0).BFE.Name, 0, ReportSheet, "", 0)
+					AutoReportModule.AppendValues(StringTable.ReadString(793378), 0, _looks(0).BFE.Name, 0, ReportSheet, "", 0)
 				Case 9
-					AutoReportModule.AppendValues(HeRep(16, 0), 0, _looks(0).BFE.Name, 0, ReportSheet, "", 0)
-					AutoReportModule.AppendValues(HeRep(17, 0), 0, _looks(0).BFH.Name, 0, ReportSheet, "", 0)
+					AutoReportModule.AppendValues(StringTable.ReadString(1118893), 0, _looks(0).BFE.Name, 0, ReportSheet, "", 0)
+					AutoReportModule.AppendValues(StringTable.ReadString(1118966), 0, _looks(0).BFH.Name, 0, ReportSheet, "", 0)
 			End Select
 		Else
 			AutoReportModule.AppendValues("Type of Test", 0, "2-Sided", 0, ReportSheet, "", 0)
@@ -181,9 +181,9 @@ Partial Public NotInheritable Class GSTwoPoissons
 		' InfoMaxVal, so both must hold at least StageNum + 1 entries.
 		If (StageNum = _looks(0).NumStages) Then
 			AutoReportModule.AppendValues("Planned Information", 0, ListSamples.FormatNumberValue(_looks(0).InfoMaxVal(StageNum), _maxValFormat), 0, ReportSheet, "", 0)
-			AutoReportModule.AppendValues(HeRep(39, 0), 0, ListSamples.FormatNumberValue(_looks(StageNum).InfoMaxVal(StageNum), _maxValFormat), 0, ReportSheet, "", 0)
+			AutoReportModule.AppendValues(StringTable.ReadString(1119167), 0, ListSamples.FormatNumberValue(_looks(StageNum).InfoMaxVal(StageNum), _maxValFormat), 0, ReportSheet, "", 0)
 		Else
-			AutoReportModule.AppendValues(HeRep(40, 0), 0, ListSamples.FormatNumberValue(_looks(StageNum).InfoMaxVal(StageNum), _maxValFormat), 0, ReportSheet, "", 0)
+			AutoReportModule.AppendValues(StringTable.ReadString(1119230), 0, ListSamples.FormatNumberValue(_looks(StageNum).InfoMaxVal(StageNum), _maxValFormat), 0, ReportSheet, "", 0)
 		End If
 
 		' This runs after every row has been appended, so the whole summary block gets the
