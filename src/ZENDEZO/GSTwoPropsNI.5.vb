@@ -36,12 +36,12 @@ Partial Public NotInheritable Class GSTwoPropsNI
             ' is non-zero from then on.
             If irow = 0 Or m_FirstTime = 0 Then
                 m_FirstTime = 1
-                Call AutoReportModule.SetReportTitleOnly(e_GSAddC1 & icon.ToString, 0, Report)
+                Call AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1120536) & icon.ToString, 0, Report)
                 ' The maximum information shown here is taken from the current look, while the
                 ' hypothesis text and NIM come from _looks(0).
                 Call AutoReportModule.AppendFormattedNumber("A Common (Fixed) Hypothesis Test Null", 0, ListSamples.FormatNumberValue(_looks(icon).InfoMaxVal(icon), InfoFormat), 0, Report, 3)
-                Call AutoReportModule.AppendFormattedNumber(e_GSInvestment, 0, _looks(0).AltHypoStr, 0, Report, 3)
-                Call AutoReportModule.AppendFormattedNumber(e_GSAddC3, 0, _looks(0).NIM, 0, Report, 3)
+                Call AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1118624), 0, _looks(0).AltHypoStr, 0, Report, 3)
+                Call AutoReportModule.AppendFormattedNumber(StringTable.ReadString(734329), 0, _looks(0).NIM, 0, Report, 3)
                 Call PlotFrameLayout.AddBindingRules(_looks(0), Report)
                 Select Case _looks(0).GSDesign
                     Case 1
@@ -50,53 +50,53 @@ Partial Public NotInheritable Class GSTwoPropsNI
                         ' cells (designs 5, 6, 8, 9).
                         AutoReportModule.SetTabs(n, 7, 0.5, 1.8, 2.8, 3.9, 4.3, 6.35, 6.9, 0, 1, 1, 1, 0, 0, 0)
                         Call AutoReportModule.ApplyRulerJustifications(n, Report)
-                        Call AutoReportModule.Invoke("", 0, e_GSAddC5, 0, e_GSAddC29, 0, e_GSAddC19, 0, Report)
-                        Call AutoReportModule.Invoke(e_GSAddC41, 0, e_GSAddC42, 0, e_GSAddC22, 0, e_GSAddC20, 0, e_GSAddC21, 0, Report)
+                        Call AutoReportModule.Invoke("", 0, StringTable.ReadString(585205), 0, StringTable.ReadString(184868), 0, StringTable.ReadString(193437), 0, Report)
+                        Call AutoReportModule.Invoke(StringTable.ReadString(193426), 0, StringTable.ReadString(828110), 0, StringTable.ReadString(905604), 0, StringTable.ReadString(230634), 0, StringTable.ReadString(831137), 0, Report)
                     Case 2, 3
                         ' Changes the shared _looks(0) for the rest of this call and beyond; the
                         ' row branch sets it again.
                         If _looks(0).GSDesign = 2 Then _looks(0).AlternativeHypo = 2
-                        Call AutoReportModule.Invoke("", 0, e_GSAddC5, 0, e_GSAddC40, 0, "", 0, e_GSAddC19, 0, Report)
+                        Call AutoReportModule.Invoke("", 0, StringTable.ReadString(585205), 0, StringTable.ReadString(1119351), 0, "", 0, StringTable.ReadString(193437), 0, Report)
                         Call AutoReportModule.SetNineTabs(n, 9, 0.5, 1.7, 2.7, 3.6, 4.7, 5.1, 6.15, 6.35, 7, 0, 1, 1, 1, 1, 0, 0, 0, 0)
                         Call AutoReportModule.ApplyRulerJustifications(n, Report)
-                        Call AutoReportModule.Invoke(e_GSAddC41, 0, e_GSAddC42, 0, e_GSAddC43, 0, e_GSAddC44, 0, e_GSAddC20, 0, e_GSAddC21, 0, Report)
+                        Call AutoReportModule.Invoke(StringTable.ReadString(193426), 0, StringTable.ReadString(828110), 0, StringTable.ReadString(1119388), 0, StringTable.ReadString(1119409), 0, StringTable.ReadString(230634), 0, StringTable.ReadString(831137), 0, Report)
                     Case 4
-                        Call AutoReportModule.Invoke("", 0, e_GSAddC5, 0, e_GSAddC40, 0, "", 0, e_GSAddC19, 0, Report)
+                        Call AutoReportModule.Invoke("", 0, StringTable.ReadString(585205), 0, StringTable.ReadString(1119351), 0, "", 0, StringTable.ReadString(193437), 0, Report)
                         Call AutoReportModule.SetNineTabs(n, 9, 0.5, 1.7, 2.7, 3.6, 4.7, 5.1, 6.15, 6.35, 7, 0, 1, 1, 1, 1, 0, 0, 0, 0)
                         Call AutoReportModule.ApplyRulerJustifications(n, Report)
-                        Call AutoReportModule.Invoke(e_GSAddC41, 0, e_GSAddC42, 0, e_GSAddC29, 0, e_GSAddC45, 0, e_GSAddC20, 0, e_GSAddC21, 0, Report)
+                        Call AutoReportModule.Invoke(StringTable.ReadString(193426), 0, StringTable.ReadString(828110), 0, StringTable.ReadString(184868), 0, StringTable.ReadString(184912), 0, StringTable.ReadString(230634), 0, StringTable.ReadString(831137), 0, Report)
                     Case 5, 6
                         ' Design 5 forces the upper-sided form before the header is written,
                         ' because the order of the e_GSAddC46 and e_GSAddC52 titles below depends
                         ' on AlternativeHypo.
                         If _looks(0).GSDesign = 5 Then _looks(0).AlternativeHypo = 2
-                        Call AutoReportModule.Invoke("", 0, "", 0, e_GSAddC37, 0, Report)
+                        Call AutoReportModule.Invoke("", 0, "", 0, StringTable.ReadString(1119430), 0, Report)
                         ' The two boundary titles swap places with the side of the test, matching
                         ' which of BE or BH fills the upper and lower columns.
                         If _looks(0).AlternativeHypo = 2 Then
-                            Call AutoReportModule.Invoke("", 0, e_GSAddC5, 0, e_GSAddC46, 0, "", 0, e_GSAddC52, 0, "", 0, e_GSAddC19, 0, Report)
+                            Call AutoReportModule.Invoke("", 0, StringTable.ReadString(585205), 0, StringTable.ReadString(1119467), 0, "", 0, StringTable.ReadString(1119518), 0, "", 0, StringTable.ReadString(193437), 0, Report)
                         Else
-                            Call AutoReportModule.Invoke("", 0, e_GSAddC5, 0, e_GSAddC52, 0, "", 0, e_GSAddC46, 0, "", 0, e_GSAddC19, 0, Report)
+                            Call AutoReportModule.Invoke("", 0, StringTable.ReadString(585205), 0, StringTable.ReadString(1119518), 0, "", 0, StringTable.ReadString(1119467), 0, "", 0, StringTable.ReadString(193437), 0, Report)
                         End If
                         Call AutoReportModule.SetNineTabs(n, 9, 0.5, 1.55, 2.5, 3.4, 4.3, 5.2, 6.15, 6.35, 7, 0, 1, 1, 1, 1, 1, 1, 0, 0)
                         Call AutoReportModule.ApplyRulerJustifications(n, Report)
-                        Call AutoReportModule.Invoke(e_GSAddC41, 0, e_GSAddC42, 0, e_GSAddC43, 0, e_GSAddC47, 0, e_GSAddC44, 0, e_GSAddC49, 0, e_GSAddC20, 0, e_GSAddC21, 0, Report)
+                        Call AutoReportModule.Invoke(StringTable.ReadString(193426), 0, StringTable.ReadString(828110), 0, StringTable.ReadString(1119388), 0, StringTable.ReadString(1119569), 0, StringTable.ReadString(1119409), 0, StringTable.ReadString(1119590), 0, StringTable.ReadString(230634), 0, StringTable.ReadString(831137), 0, Report)
                     Case 7
-                        Call AutoReportModule.Invoke("", 0, e_GSAddC5, 0, e_GSAddC40, 0, "", 0, e_GSAddC19, 0, Report)
+                        Call AutoReportModule.Invoke("", 0, StringTable.ReadString(585205), 0, StringTable.ReadString(1119351), 0, "", 0, StringTable.ReadString(193437), 0, Report)
                         Call AutoReportModule.SetNineTabs(n, 9, 0.5, 1.7, 2.7, 3.6, 4.7, 5.1, 6.15, 6.35, 7, 0, 1, 1, 1, 1, 0, 0, 0, 0)
                         Call AutoReportModule.ApplyRulerJustifications(n, Report)
-                        Call AutoReportModule.Invoke(e_GSAddC41, 0, e_GSAddC42, 0, e_GSAddC29, 0, e_GSAddC45, 0, e_GSAddC20, 0, e_GSAddC21, 0, Report)
+                        Call AutoReportModule.Invoke(StringTable.ReadString(193426), 0, StringTable.ReadString(828110), 0, StringTable.ReadString(184868), 0, StringTable.ReadString(184912), 0, StringTable.ReadString(230634), 0, StringTable.ReadString(831137), 0, Report)
                     Case 8, 9
                         If _looks(0).GSDesign = 5 Then _looks(0).AlternativeHypo = 2
-                        Call AutoReportModule.Invoke("", 0, "", 0, e_GSAddC37, 0, Report)
+                        Call AutoReportModule.Invoke("", 0, "", 0, StringTable.ReadString(1119430), 0, Report)
                         If _looks(0).AlternativeHypo = 2 Then
-                            Call AutoReportModule.Invoke("", 0, e_GSAddC5, 0, e_GSAddC46, 0, "", 0, e_GSAddC52, 0, "", 0, e_GSAddC19, 0, Report)
+                            Call AutoReportModule.Invoke("", 0, StringTable.ReadString(585205), 0, StringTable.ReadString(1119467), 0, "", 0, StringTable.ReadString(1119518), 0, "", 0, StringTable.ReadString(193437), 0, Report)
                         Else
-                            Call AutoReportModule.Invoke("", 0, e_GSAddC5, 0, e_GSAddC52, 0, "", 0, e_GSAddC46, 0, "", 0, e_GSAddC19, 0, Report)
+                            Call AutoReportModule.Invoke("", 0, StringTable.ReadString(585205), 0, StringTable.ReadString(1119518), 0, "", 0, StringTable.ReadString(1119467), 0, "", 0, StringTable.ReadString(193437), 0, Report)
                         End If
                         Call AutoReportModule.SetNineTabs(n, 9, 0.5, 1.55, 2.5, 3.4, 4.3, 5.2, 6.15, 6.35, 7, 0, 1, 1, 1, 1, 1, 1, 0, 0)
                         Call AutoReportModule.ApplyRulerJustifications(n, Report)
-                        Call AutoReportModule.Invoke(e_GSAddC41, 0, e_GSAddC42, 0, e_GSAddC43, 0, e_GSAddC47, 0, e_GSAddC44, 0, e_GSAddC49, 0, e_GSAddC20, 0, e_GSAddC21, 0, Report)
+                        Call AutoReportModule.Invoke(StringTable.ReadString(193426), 0, StringTable.ReadString(828110), 0, StringTable.ReadString(1119388), 0, StringTable.ReadString(1119569), 0, StringTable.ReadString(1119409), 0, StringTable.ReadString(1119590), 0, StringTable.ReadString(230634), 0, StringTable.ReadString(831137), 0, Report)
                 End Select
             End If
 
@@ -104,7 +104,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
 
             ' order is non-empty only on the last row, and only when the table is for the last
             ' look and EntryCount equals BaseIndex. It is prefixed to that row's information cell.
-            If icon = EntryCount And m = EntryCount And EntryCount = BaseIndex Then order = e_GSAddC53 Else order = ""
+            If icon = EntryCount And m = EntryCount And EntryCount = BaseIndex Then order = StringTable.ReadString(195739) Else order = ""
 
             ' ReDim without Preserve gives a fresh buffer of 21 slots holding Nothing for each
             ' row. A cell skipped in this row, such as Z when the check below fails, therefore
@@ -137,11 +137,11 @@ Partial Public NotInheritable Class GSTwoPropsNI
                             ' Design 1 has only an efficacy boundary, so a row is either labelled
                             ' e_GSRej or left blank.
                             If _looks(m).Z > _looks(icon).BE.HiBndZ(m) Then
-                                AuxStr = e_GSRej
+                                AuxStr = StringTable.ReadString(1119628)
                             End If
                         Else
                             If _looks(m).Z < _looks(icon).BE.LoBndZ(m) Then
-                                AuxStr = e_GSRej
+                                AuxStr = StringTable.ReadString(1119628)
                             End If
                         End If
                     End If
@@ -185,17 +185,17 @@ Partial Public NotInheritable Class GSTwoPropsNI
                         ' labelled e_GSRejE only.
                         If _looks(0).AlternativeHypo = 2 Then
                             If _looks(m).Z > _looks(icon).BE.HiBndZ(m) Then
-                                RowBuffer(5) = e_GSRejE
+                                RowBuffer(5) = StringTable.ReadString(1119679)
                             ElseIf (_looks(m).Z < _looks(icon).BH.LoBndZ(m)) Then
-                                RowBuffer(5) = e_GSRejH
+                                RowBuffer(5) = StringTable.ReadString(1119716)
                             End If
                         Else
                             ' Lower-sided mirror: a Z below BE.Lo means efficacy, and a Z above
                             ' BH.Hi means harm.
                             If _looks(m).Z < _looks(icon).BE.LoBndZ(m) Then
-                                RowBuffer(5) = e_GSRejE
+                                RowBuffer(5) = StringTable.ReadString(1119679)
                             ElseIf _looks(m).Z > _looks(icon).BH.HiBndZ(m) Then
-                                RowBuffer(5) = e_GSRejH
+                                RowBuffer(5) = StringTable.ReadString(1119716)
                             End If
                         End If
                     End If
@@ -229,15 +229,15 @@ Partial Public NotInheritable Class GSTwoPropsNI
                         ' e_GSRejL.
                         If _looks(0).AlternativeHypo = 2 Then
                             If _looks(m).Z > _looks(icon).BE.HiBndZ(m) Then
-                                RowBuffer(5) = e_GSRejL
+                                RowBuffer(5) = StringTable.ReadString(1119753)
                             ElseIf (_looks(m).Z < _looks(icon).BFE.LoBndZ(m)) Then
-                                RowBuffer(5) = e_GSRejFu
+                                RowBuffer(5) = StringTable.ReadString(1119786)
                             End If
                         Else
                             If _looks(m).Z < _looks(icon).BE.LoBndZ(m) Then
-                                RowBuffer(5) = e_GSRejL
+                                RowBuffer(5) = StringTable.ReadString(1119753)
                             ElseIf (_looks(m).Z > _looks(icon).BFE.HiBndZ(m)) Then
-                                RowBuffer(5) = e_GSRejFu
+                                RowBuffer(5) = StringTable.ReadString(1119786)
                             End If
                         End If
                     End If
@@ -283,24 +283,24 @@ Partial Public NotInheritable Class GSTwoPropsNI
                         If _looks(0).AlternativeHypo = 2 Then
                             If _looks(m).Z > _looks(icon).BFH.HiBndZ(m) Then
                                 If _looks(m).Z > _looks(icon).BE.HiBndZ(m) Then
-                                    RowBuffer(7) = e_GSRejL_Up
+                                    RowBuffer(7) = StringTable.ReadString(1119819)
                                 ElseIf (_looks(m).Z < _looks(icon).BFE.LoBndZ(m)) Then
-                                    RowBuffer(7) = e_GSReDoA
+                                    RowBuffer(7) = StringTable.ReadString(1119866)
                                 Else
-                                    RowBuffer(7) = e_GSRejL_Lo
+                                    RowBuffer(7) = StringTable.ReadString(1119913)
                                 End If
                             ElseIf (_looks(m).Z < _looks(icon).BFE.LoBndZ(m)) Then
                                 ' Below BFE.Lo, a Z that is also below BH.Lo gives e_GSRejFu_Lo;
                                 ' otherwise it gives e_GSRejFu_Up.
                                 If _looks(m).Z < _looks(icon).BH.LoBndZ(m) Then
-                                    RowBuffer(7) = e_GSRejFu_Lo
+                                    RowBuffer(7) = StringTable.ReadString(1119950)
                                 Else
-                                    RowBuffer(7) = e_GSRejFu_Up
+                                    RowBuffer(7) = StringTable.ReadString(1119997)
                                 End If
                             ElseIf _looks(m).Z < _looks(icon).BH.LoBndZ(m) Then
-                                RowBuffer(7) = e_GSRejH
+                                RowBuffer(7) = StringTable.ReadString(1119716)
                             ElseIf _looks(m).Z > _looks(icon).BE.HiBndZ(m) Then
-                                RowBuffer(7) = e_GSRejE
+                                RowBuffer(7) = StringTable.ReadString(1119679)
                             End If
                         Else
                             ' Lower-sided mirror of the branch above. Every Hi/Lo pair and every
@@ -308,22 +308,22 @@ Partial Public NotInheritable Class GSTwoPropsNI
                             ' one branch needs the same change here.
                             If _looks(m).Z < _looks(icon).BFH.LoBndZ(m) Then
                                 If _looks(m).Z < _looks(icon).BE.LoBndZ(m) Then
-                                    RowBuffer(7) = e_GSRejL_Up
+                                    RowBuffer(7) = StringTable.ReadString(1119819)
                                 ElseIf (_looks(m).Z > _looks(icon).BFE.HiBndZ(m)) Then
-                                    RowBuffer(7) = e_GSReDoA
+                                    RowBuffer(7) = StringTable.ReadString(1119866)
                                 Else
-                                    RowBuffer(7) = e_GSRejL_Lo
+                                    RowBuffer(7) = StringTable.ReadString(1119913)
                                 End If
                             ElseIf (_looks(m).Z > _looks(icon).BFE.HiBndZ(m)) Then
                                 If _looks(m).Z > _looks(icon).BH.HiBndZ(m) Then
-                                    RowBuffer(7) = e_GSRejFu_Lo
+                                    RowBuffer(7) = StringTable.ReadString(1119950)
                                 Else
-                                    RowBuffer(7) = e_GSRejFu_Up
+                                    RowBuffer(7) = StringTable.ReadString(1119997)
                                 End If
                             ElseIf _looks(m).Z > _looks(icon).BH.HiBndZ(m) Then
-                                RowBuffer(7) = e_GSRejH
+                                RowBuffer(7) = StringTable.ReadString(1119716)
                             ElseIf _looks(m).Z < _looks(icon).BE.LoBndZ(m) Then
-                                RowBuffer(7) = e_GSRejE
+                                RowBuffer(7) = StringTable.ReadString(1119679)
                             End If
                         End If
                     End If
@@ -356,15 +356,15 @@ Partial Public NotInheritable Class GSTwoPropsNI
                         ' label per row.
                         If _looks(0).AlternativeHypo = 2 Then
                             If _looks(m).Z > _looks(icon).BE.HiBndZ(m) Then
-                                RowBuffer(5) = e_GSRejL
+                                RowBuffer(5) = StringTable.ReadString(1119753)
                             ElseIf (_looks(m).Z < _looks(icon).BFE.LoBndZ(m)) Then
-                                RowBuffer(5) = e_GSRejFu
+                                RowBuffer(5) = StringTable.ReadString(1119786)
                             End If
                         Else
                             If _looks(m).Z < _looks(icon).BE.LoBndZ(m) Then
-                                RowBuffer(5) = e_GSRejL
+                                RowBuffer(5) = StringTable.ReadString(1119753)
                             ElseIf (_looks(m).Z > _looks(icon).BFE.HiBndZ(m)) Then
-                                RowBuffer(5) = e_GSRejFu
+                                RowBuffer(5) = StringTable.ReadString(1119786)
                             End If
                         End If
                     End If
@@ -404,42 +404,42 @@ Partial Public NotInheritable Class GSTwoPropsNI
                         If _looks(0).AlternativeHypo = 2 Then
                             If _looks(m).Z > _looks(icon).BFH.HiBndZ(m) Then
                                 If _looks(m).Z > _looks(icon).BE.HiBndZ(m) Then
-                                    RowBuffer(7) = e_GSRejL_Up
+                                    RowBuffer(7) = StringTable.ReadString(1119819)
                                 ElseIf (_looks(m).Z < _looks(icon).BFE.LoBndZ(m)) Then
-                                    RowBuffer(7) = e_GSReDoA
+                                    RowBuffer(7) = StringTable.ReadString(1119866)
                                 Else
-                                    RowBuffer(7) = e_GSRejL_Lo
+                                    RowBuffer(7) = StringTable.ReadString(1119913)
                                 End If
                             ElseIf (_looks(m).Z < _looks(icon).BFE.LoBndZ(m)) Then
                                 If _looks(m).Z < _looks(icon).BH.LoBndZ(m) Then
-                                    RowBuffer(7) = e_GSRejFu_Lo
+                                    RowBuffer(7) = StringTable.ReadString(1119950)
                                 Else
-                                    RowBuffer(7) = e_GSRejFu_Up
+                                    RowBuffer(7) = StringTable.ReadString(1119997)
                                 End If
                             ElseIf _looks(m).Z < _looks(icon).BH.LoBndZ(m) Then
-                                RowBuffer(7) = e_GSRejH
+                                RowBuffer(7) = StringTable.ReadString(1119716)
                             ElseIf _looks(m).Z > _looks(icon).BE.HiBndZ(m) Then
-                                RowBuffer(7) = e_GSRejE
+                                RowBuffer(7) = StringTable.ReadString(1119679)
                             End If
                         Else
                             If _looks(m).Z < _looks(icon).BFH.LoBndZ(m) Then
                                 If _looks(m).Z < _looks(icon).BE.LoBndZ(m) Then
-                                    RowBuffer(7) = e_GSRejL_Up
+                                    RowBuffer(7) = StringTable.ReadString(1119819)
                                 ElseIf (_looks(m).Z > _looks(icon).BFE.HiBndZ(m)) Then
-                                    RowBuffer(7) = e_GSReDoA
+                                    RowBuffer(7) = StringTable.ReadString(1119866)
                                 Else
-                                    RowBuffer(7) = e_GSRejL_Lo
+                                    RowBuffer(7) = StringTable.ReadString(1119913)
                                 End If
                             ElseIf (_looks(m).Z > _looks(icon).BFE.HiBndZ(m)) Then
                                 If _looks(m).Z > _looks(icon).BH.HiBndZ(m) Then
-                                    RowBuffer(7) = e_GSRejFu_Lo
+                                    RowBuffer(7) = StringTable.ReadString(1119950)
                                 Else
-                                    RowBuffer(7) = e_GSRejFu_Up
+                                    RowBuffer(7) = StringTable.ReadString(1119997)
                                 End If
                             ElseIf _looks(m).Z > _looks(icon).BH.HiBndZ(m) Then
-                                RowBuffer(7) = e_GSRejH
+                                RowBuffer(7) = StringTable.ReadString(1119716)
                             ElseIf _looks(m).Z < _looks(icon).BE.LoBndZ(m) Then
-                                RowBuffer(7) = e_GSRejE
+                                RowBuffer(7) = StringTable.ReadString(1119679)
                             End If
                         End If
                     End If
@@ -456,7 +456,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
         ' an InfoVal(EntryCount) of 120 in the last look against 100 in _looks(0) prints 1.2 in
         ' PropsFormat, followed by ")." to close the text in e_GSAlphCH.
         If (icon = EntryCount) And (EntryCount = BaseIndex) Then
-            LooVal = e_GSAlphCH
+            LooVal = StringTable.ReadString(1120034)
             ' The ratio is divided in floating point and formatted with the same PropsFormat as
             ' the information column.
             Call AutoReportModule.AddFooterText(LooVal & ListSamples.FormatNumberValue(_looks(EntryCount).InfoVal(EntryCount) / _looks(0).InfoVal(EntryCount), PropsFormat) & ").", 0, Report, 0)
