@@ -254,7 +254,7 @@ Partial Public NotInheritable Class GSTwoSurv
         InParms.EditInteractive = CInt(PanelObjects(TitleNo).V(0))
         InParms.Overlay = 0
 
-        InParms.Labels.XVar = LblInt
+        InParms.Labels.XVar = StringTable.ReadString(193426)
         InParms.Labels.YVar = "Information Time Proportion"
         InParms.Labels.T = "Type I Error"      '= Type I Error
         InParms.DataLabelVar = 0
@@ -286,22 +286,22 @@ Partial Public NotInheritable Class GSTwoSurv
         ' Label slots 0 to 9 are allocated. Slots 1 to 7 are filled.
         ReDim InParms.GSParms.OrigLabel(0 To 9)
         ReDim InParms.GSParms.ActiveLabel(0 To 9)
-        InParms.GSParms.OrigLabel(1) = LblBE
-        InParms.GSParms.OrigLabel(2) = LblBH
-        InParms.GSParms.OrigLabel(3) = LblBFH
-        InParms.GSParms.OrigLabel(4) = LblBFE
-        InParms.GSParms.OrigLabel(5) = LblTime
-        InParms.GSParms.OrigLabel(6) = LblInfoTime
-        InParms.GSParms.OrigLabel(7) = LblNperLook
+        InParms.GSParms.OrigLabel(1) = StringTable.ReadString(190554)
+        InParms.GSParms.OrigLabel(2) = StringTable.ReadString(190569)
+        InParms.GSParms.OrigLabel(3) = StringTable.ReadString(190598)
+        InParms.GSParms.OrigLabel(4) = StringTable.ReadString(190627)
+        InParms.GSParms.OrigLabel(5) = StringTable.ReadString(190656)
+        InParms.GSParms.OrigLabel(6) = StringTable.ReadString(567965)
+        InParms.GSParms.OrigLabel(7) = StringTable.ReadString(568004)
 
         ' Design 4 matches both overrides, so it gets LblBS in slot 2 and LblBF in slot 4.
         If _looks(0).GSDesign = 1 Or
         _looks(0).GSDesign = 4 Then
-            InParms.GSParms.OrigLabel(2) = LblBS
+            InParms.GSParms.OrigLabel(2) = StringTable.ReadString(193801)
         End If
         If _looks(0).GSDesign = 7 Or
         _looks(0).GSDesign = 4 Then
-            InParms.GSParms.OrigLabel(4) = LblBF
+            InParms.GSParms.OrigLabel(4) = StringTable.ReadString(193836)
         End If
         ' Called after the design overrides so it works from the final OrigLabel values.
         InParms.GSParms.BuildActiveLabels()
