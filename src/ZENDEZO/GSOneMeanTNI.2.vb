@@ -480,7 +480,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
 				End If
 			Next I
 			For I = 1 To _looks(0).NumStages
-				CalcStageCriticalValues(_looks(0), _looks(I))
+				CopyLookSettings(_looks(0), _looks(I))
 			Next I
 
 			' ReDim without Preserve clears the boundary arrays of each look, sized to that look's

@@ -47,7 +47,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
             _looks(0).N2(j) = _looks(0).N2(0) * _looks(0).InfoPropsAct(j)
 
             ' Maximum information uses the full planned size N1(0) with this stage's sigma.
-            _looks(0).InfoMaxVal(j) = ComputeInformation(_looks(0).Sig1K(j), _looks(0).N1(0))
+            _looks(0).InfoMaxVal(j) = RENLEVO.ComputeInformation(_looks(0).Sig1K(j), _looks(0).N1(0))
             _looks(0).InfoVal(j) = _looks(0).InfoPropsAct(j) * _looks(0).InfoMaxVal(j)
             ' Degrees of freedom for the one-sample mean are n - 1.
             _looks(0).df(j) = _looks(0).N1(j) - 1
@@ -88,7 +88,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
 
                             .N1(i) = _looks(i).M1.N
                             .N2(i) = _looks(i).M2.N
-                            .InfoVal(i) = ComputeInformation(.Sig1Stg(i), .N1(i))
+                            .InfoVal(i) = RENLEVO.ComputeInformation(.Sig1Stg(i), .N1(i))
                             .InfoMaxVal(i) = _looks(0).InfoMaxVal(i)
                             .FinalN1(i) = .InfoMaxVal(i) * (_looks(0).Sig1K(i) ^ 2)
                             .InfoPropsAct(i) = .InfoVal(i) / .InfoMaxVal(i)
@@ -121,8 +121,8 @@ Partial Public NotInheritable Class GSOneMeanTNI
                     Else
                         .N1(i) = _looks(0).N1(i)
                         .FinalN1(i) = _looks(0).N1(_looks(0).NumStages)
-                        .InfoVal(i) = ComputeInformation(.Sig1Stg(i), .N1(i))
-                        .InfoMaxVal(i) = ComputeInformation(.Sig1K(i), .FinalN1(i))
+                        .InfoVal(i) = RENLEVO.ComputeInformation(.Sig1Stg(i), .N1(i))
+                        .InfoMaxVal(i) = RENLEVO.ComputeInformation(.Sig1K(i), .FinalN1(i))
                         .InfoPropsAct(i) = _looks(0).InfoPropsAct(i)
                     End If
                     .df(i) = .N1(i) - 1
@@ -164,16 +164,16 @@ Partial Public NotInheritable Class GSOneMeanTNI
                 ' InfoVal equals InfoMaxVal.
                 .InfoPropsAct(_looks(0).NumStages) = 1
                 .FinalN1(_looks(0).NumStages) = _looks(_looks(0).NumStages).M1.N
-                .InfoVal(_looks(0).NumStages) = ComputeInformation(.Sig1Stg(_looks(0).NumStages), .N1(_looks(0).NumStages))
-                .InfoMaxVal(_looks(0).NumStages) = ComputeInformation(.Sig1Stg(_looks(0).NumStages), .N1(_looks(0).NumStages))
+                .InfoVal(_looks(0).NumStages) = RENLEVO.ComputeInformation(.Sig1Stg(_looks(0).NumStages), .N1(_looks(0).NumStages))
+                .InfoMaxVal(_looks(0).NumStages) = RENLEVO.ComputeInformation(.Sig1Stg(_looks(0).NumStages), .N1(_looks(0).NumStages))
                 .df(_looks(0).NumStages) = .N1(_looks(0).NumStages) - 1
             Else
 
                 For j = 1 To _looks(0).NumStages
                     .N1(j) = _looks(0).N1(j)
                     .FinalN1(j) = _looks(0).N1(_looks(0).NumStages)
-                    .InfoVal(j) = ComputeInformation(.Sig1Stg(j), .N1(j))
-                    .InfoMaxVal(j) = ComputeInformation(.Sig1K(j), .FinalN1(j))
+                    .InfoVal(j) = RENLEVO.ComputeInformation(.Sig1Stg(j), .N1(j))
+                    .InfoMaxVal(j) = RENLEVO.ComputeInformation(.Sig1K(j), .FinalN1(j))
                     .InfoPropsAct(j) = _looks(0).InfoPropsAct(j)
                     .df(j) = .N1(j) - 1
                 Next j

@@ -19,7 +19,7 @@ Partial Public NotInheritable Class GSTwoMeans
             _looks(0).N2(stage) = _looks(0).N2(0) * _looks(0).InfoPropsAct(stage)
             ' Maximum information uses the full planned sizes N1(0) and N2(0), but each stage's
             ' own sigmas.
-            _looks(0).InfoMaxVal(stage) = InfoMaxVal(_looks(0).Sig1K(stage), _looks(0).Sig2K(stage), _looks(0).N1(0), _looks(0).N2(0))
+            _looks(0).InfoMaxVal(stage) = RENLEVO.InfoMaxVal(_looks(0).Sig1K(stage), _looks(0).Sig2K(stage), _looks(0).N1(0), _looks(0).N2(0))
             _looks(0).InfoVal(stage) = _looks(0).InfoPropsAct(stage) * _looks(0).InfoMaxVal(stage)
         Next
 
@@ -54,7 +54,7 @@ Partial Public NotInheritable Class GSTwoMeans
                     If look <= stage Then
                         _looks(stage).N1(look) = _looks(look).M1.N
                         _looks(stage).N2(look) = _looks(look).M2.N
-                        _looks(stage).InfoVal(look) = InfoMaxVal(_looks(0).Sig1K(look), _looks(0).Sig2K(look), _looks(stage).N1(look), _looks(stage).N2(look))
+                        _looks(stage).InfoVal(look) = RENLEVO.InfoMaxVal(_looks(0).Sig1K(look), _looks(0).Sig2K(look), _looks(stage).N1(look), _looks(stage).N2(look))
                         _looks(stage).InfoMaxVal(look) = _looks(0).InfoMaxVal(look)
                         ' Inverts the two-means information I = 1/(s1²/n1 + s2²/n2) with n1 =
                         ' ratio × n2. For example, s1 = s2 = 1, ratio 1 and I = 50 give FinalN2 =
@@ -98,8 +98,8 @@ Partial Public NotInheritable Class GSTwoMeans
                     _looks(stage).N2(look) = _looks(0).N2(look)
                     _looks(stage).FinalN1(look) = _looks(0).N1(_looks(0).NumStages)
                     _looks(stage).FinalN2(look) = _looks(0).N2(_looks(0).NumStages)
-                    _looks(stage).InfoVal(look) = InfoMaxVal(_looks(0).Sig1K(look), _looks(0).Sig2K(look), _looks(stage).N1(look), _looks(stage).N2(look))
-                    _looks(stage).InfoMaxVal(look) = InfoMaxVal(_looks(0).Sig1K(look), _looks(0).Sig2K(look), _looks(stage).FinalN1(look), _looks(stage).FinalN2(look))
+                    _looks(stage).InfoVal(look) = RENLEVO.InfoMaxVal(_looks(0).Sig1K(look), _looks(0).Sig2K(look), _looks(stage).N1(look), _looks(stage).N2(look))
+                    _looks(stage).InfoMaxVal(look) = RENLEVO.InfoMaxVal(_looks(0).Sig1K(look), _looks(0).Sig2K(look), _looks(stage).FinalN1(look), _looks(stage).FinalN2(look))
                     _looks(stage).InfoPropsAct(look) = _looks(0).InfoPropsAct(look)
                 End If
             Next look
@@ -137,8 +137,8 @@ Partial Public NotInheritable Class GSTwoMeans
                 .FinalN2(_looks(0).NumStages) = _looks(_looks(0).NumStages).M2.N
                 ' Information and maximum are both computed from the final observed sizes, so the
                 ' proportion is exactly 1.
-                .InfoVal(_looks(0).NumStages) = InfoMaxVal(_looks(0).Sig1K(0), _looks(0).Sig2K(0), .N1(_looks(0).NumStages), .N2(_looks(0).NumStages))
-                .InfoMaxVal(_looks(0).NumStages) = InfoMaxVal(_looks(0).Sig1K(0), _looks(0).Sig2K(0), .N1(_looks(0).NumStages), .N2(_looks(0).NumStages))
+                .InfoVal(_looks(0).NumStages) = RENLEVO.InfoMaxVal(_looks(0).Sig1K(0), _looks(0).Sig2K(0), .N1(_looks(0).NumStages), .N2(_looks(0).NumStages))
+                .InfoMaxVal(_looks(0).NumStages) = RENLEVO.InfoMaxVal(_looks(0).Sig1K(0), _looks(0).Sig2K(0), .N1(_looks(0).NumStages), .N2(_looks(0).NumStages))
                 'PUT IN MAXIMUM VARIABLE AS CONSTANT IN FINAL STAGE (NOT IN GRAPH TABLE)
             Else
                 For copyLook = 1 To _looks(0).NumStages
@@ -146,8 +146,8 @@ Partial Public NotInheritable Class GSTwoMeans
                     .N2(copyLook) = _looks(0).N2(copyLook)
                     .FinalN1(copyLook) = _looks(0).N1(_looks(0).NumStages)
                     .FinalN2(copyLook) = _looks(0).N2(_looks(0).NumStages)
-                    .InfoVal(copyLook) = InfoMaxVal(_looks(0).Sig1K(copyLook), _looks(0).Sig2K(copyLook), .N1(copyLook), .N2(copyLook))
-                    .InfoMaxVal(copyLook) = InfoMaxVal(_looks(0).Sig1K(copyLook), _looks(0).Sig2K(copyLook), .FinalN1(copyLook), .FinalN2(copyLook))
+                    .InfoVal(copyLook) = RENLEVO.InfoMaxVal(_looks(0).Sig1K(copyLook), _looks(0).Sig2K(copyLook), .N1(copyLook), .N2(copyLook))
+                    .InfoMaxVal(copyLook) = RENLEVO.InfoMaxVal(_looks(0).Sig1K(copyLook), _looks(0).Sig2K(copyLook), .FinalN1(copyLook), .FinalN2(copyLook))
                     .InfoPropsAct(copyLook) = _looks(0).InfoPropsAct(copyLook)
                 Next
             End If

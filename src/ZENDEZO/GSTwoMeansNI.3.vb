@@ -93,7 +93,7 @@ Partial Public NotInheritable Class GSTwoMeansNI
 			' proportion 0.4 gives 40.
 			_looks(0).N1(I) = _looks(0).N1(0) * _looks(0).InfoPropsAct(I)
 			_looks(0).N2(I) = _looks(0).N2(0) * _looks(0).InfoPropsAct(I)
-			Infoi = InfoMaxVal(_looks(0).Sig1K(I), _looks(0).Sig2K(I), _looks(0).N1(0), _looks(0).N2(0))
+			Infoi = RENLEVO.InfoMaxVal(_looks(0).Sig1K(I), _looks(0).Sig2K(I), _looks(0).N1(0), _looks(0).N2(0))
 			_looks(0).InfoMaxVal(I) = Infoi
 			_looks(0).InfoVal(I) = _looks(0).InfoPropsAct(I) * _looks(0).InfoMaxVal(I)
 		Next
@@ -129,7 +129,7 @@ Partial Public NotInheritable Class GSTwoMeansNI
 						'All I stages in this look are the same
 						_looks(J).N1(I) = _looks(I).M1.N
 						_looks(J).N2(I) = _looks(I).M2.N
-						_looks(J).InfoVal(I) = InfoMaxVal(_looks(0).Sig1K(I), _looks(0).Sig2K(I), _looks(J).N1(I), _looks(J).N2(I))
+						_looks(J).InfoVal(I) = RENLEVO.InfoMaxVal(_looks(0).Sig1K(I), _looks(0).Sig2K(I), _looks(J).N1(I), _looks(J).N2(I))
 						'The information value is the same as computed above
 						_looks(J).InfoMaxVal(I) = _looks(0).InfoMaxVal(I)
 						' The planned sample size comes from the information times the variance
@@ -177,8 +177,8 @@ Partial Public NotInheritable Class GSTwoMeansNI
 					_looks(J).N2(I) = _looks(0).N2(I)
 					_looks(J).FinalN1(I) = _looks(0).N1(_looks(0).NumStages)
 					_looks(J).FinalN2(I) = _looks(0).N2(_looks(0).NumStages)
-					_looks(J).InfoVal(I) = InfoMaxVal(_looks(0).Sig1K(I), _looks(0).Sig2K(I), _looks(J).N1(I), _looks(J).N2(I))
-					_looks(J).InfoMaxVal(I) = InfoMaxVal(_looks(0).Sig1K(I), _looks(0).Sig2K(I), _looks(J).FinalN1(I), _looks(J).FinalN2(I))
+					_looks(J).InfoVal(I) = RENLEVO.InfoMaxVal(_looks(0).Sig1K(I), _looks(0).Sig2K(I), _looks(J).N1(I), _looks(J).N2(I))
+					_looks(J).InfoMaxVal(I) = RENLEVO.InfoMaxVal(_looks(0).Sig1K(I), _looks(0).Sig2K(I), _looks(J).FinalN1(I), _looks(J).FinalN2(I))
 					_looks(J).InfoPropsAct(I) = _looks(0).InfoPropsAct(I)
 				End If
 			Next
@@ -212,16 +212,16 @@ Partial Public NotInheritable Class GSTwoMeansNI
 			_looks(_looks(0).NumStages).InfoPropsAct(_looks(0).NumStages) = 1.0
 			_looks(_looks(0).NumStages).FinalN1(_looks(0).NumStages) = _looks(_looks(0).NumStages).M1.N
 			_looks(_looks(0).NumStages).FinalN2(_looks(0).NumStages) = _looks(_looks(0).NumStages).M2.N
-			_looks(_looks(0).NumStages).InfoVal(_looks(0).NumStages) = InfoMaxVal(_looks(0).Sig1K(0), _looks(0).Sig2K(0), _looks(_looks(0).NumStages).N1(_looks(0).NumStages), _looks(_looks(0).NumStages).N2(_looks(0).NumStages))
-			_looks(_looks(0).NumStages).InfoMaxVal(_looks(0).NumStages) = InfoMaxVal(_looks(0).Sig1K(0), _looks(0).Sig2K(0), _looks(_looks(0).NumStages).N1(_looks(0).NumStages), _looks(_looks(0).NumStages).N2(_looks(0).NumStages))
+			_looks(_looks(0).NumStages).InfoVal(_looks(0).NumStages) = RENLEVO.InfoMaxVal(_looks(0).Sig1K(0), _looks(0).Sig2K(0), _looks(_looks(0).NumStages).N1(_looks(0).NumStages), _looks(_looks(0).NumStages).N2(_looks(0).NumStages))
+			_looks(_looks(0).NumStages).InfoMaxVal(_looks(0).NumStages) = RENLEVO.InfoMaxVal(_looks(0).Sig1K(0), _looks(0).Sig2K(0), _looks(_looks(0).NumStages).N1(_looks(0).NumStages), _looks(_looks(0).NumStages).N2(_looks(0).NumStages))
 		Else
 			For I = 1 To _looks(0).NumStages
 				_looks(_looks(0).NumStages).N1(I) = _looks(0).N1(I)
 				_looks(_looks(0).NumStages).N2(I) = _looks(0).N2(I)
 				_looks(_looks(0).NumStages).FinalN1(I) = _looks(0).N1(_looks(0).NumStages)
 				_looks(_looks(0).NumStages).FinalN2(I) = _looks(0).N2(_looks(0).NumStages)
-				_looks(_looks(0).NumStages).InfoVal(I) = InfoMaxVal(_looks(0).Sig1K(I), _looks(0).Sig2K(I), _looks(_looks(0).NumStages).N1(I), _looks(_looks(0).NumStages).N2(I))
-				_looks(_looks(0).NumStages).InfoMaxVal(I) = InfoMaxVal(_looks(0).Sig1K(I), _looks(0).Sig2K(I), _looks(_looks(0).NumStages).FinalN1(I), _looks(_looks(0).NumStages).FinalN2(I))
+				_looks(_looks(0).NumStages).InfoVal(I) = RENLEVO.InfoMaxVal(_looks(0).Sig1K(I), _looks(0).Sig2K(I), _looks(_looks(0).NumStages).N1(I), _looks(_looks(0).NumStages).N2(I))
+				_looks(_looks(0).NumStages).InfoMaxVal(I) = RENLEVO.InfoMaxVal(_looks(0).Sig1K(I), _looks(0).Sig2K(I), _looks(_looks(0).NumStages).FinalN1(I), _looks(_looks(0).NumStages).FinalN2(I))
 				_looks(_looks(0).NumStages).InfoPropsAct(I) = _looks(0).InfoPropsAct(I)
 			Next
 		End If

@@ -47,7 +47,7 @@ Partial Public NotInheritable Class GSTwoMeansT
                 ' information. For example, N1(0) = 100 at proportion 0.5 gives 50.
                 .N1(i) = .N1(0) * .InfoPropsAct(i)
                 .N2(i) = .N2(0) * .InfoPropsAct(i)
-                .InfoMaxVal(i) = InfoMaxVal(_looks(0).Sig1K(i), _looks(0).Sig2K(i), .N1(0), .N2(0))
+                .InfoMaxVal(i) = RENLEVO.InfoMaxVal(_looks(0).Sig1K(i), _looks(0).Sig2K(i), .N1(0), .N2(0))
                 'Find the Actual Information
                 .InfoVal(i) = .InfoPropsAct(i) * .InfoMaxVal(i)
                 If _meanType.tType = GSTwoMeansT_TType.FNCurtailed Then
@@ -113,7 +113,7 @@ Partial Public NotInheritable Class GSTwoMeansT
                         If j <= k Then
                             .N1(j) = _looks(j).M1.N
                             .N2(j) = _looks(j).M2.N
-                            .InfoVal(j) = InfoMaxVal(.Sig1Stg(j), .Sig2Stg(j), .N1(j), .N2(j))
+                            .InfoVal(j) = RENLEVO.InfoMaxVal(.Sig1Stg(j), .Sig2Stg(j), .N1(j), .N2(j))
                             .InfoMaxVal(j) = _looks(0).InfoMaxVal(j)
                             ' This inverts info = n2 / (Sig1K^2 / r + Sig2K^2) for n1 = r * n2.
                             ' With max info 10, both sigmas 1 and r = 1, it gives FinalN2 = 20 and
@@ -165,8 +165,8 @@ Partial Public NotInheritable Class GSTwoMeansT
                         ' Every look shares the final sample size of row 0's last stage.
                         .FinalN1(j) = _looks(0).N1(_looks(0).NumStages)
                         .FinalN2(j) = _looks(0).N2(_looks(0).NumStages)
-                        .InfoVal(j) = InfoMaxVal(.Sig1Stg(j), .Sig2Stg(j), .N1(j), .N2(j))
-                        .InfoMaxVal(j) = InfoMaxVal(.Sig1K(j), .Sig2K(j), .FinalN1(j), .FinalN2(j))
+                        .InfoVal(j) = RENLEVO.InfoMaxVal(.Sig1Stg(j), .Sig2Stg(j), .N1(j), .N2(j))
+                        .InfoMaxVal(j) = RENLEVO.InfoMaxVal(.Sig1K(j), .Sig2K(j), .FinalN1(j), .FinalN2(j))
                         .InfoPropsAct(j) = _looks(0).InfoPropsAct(j)
                     End If
                     If _meanType.tType = GSTwoMeansT_TType.FNCurtailed Then
@@ -230,10 +230,10 @@ Partial Public NotInheritable Class GSTwoMeansT
                         _looks(0).NumStages).M1.N
                 .FinalN2(_looks(0).NumStages) = _looks( _
                         _looks(0).NumStages).M2.N
-                .InfoVal(_looks(0).NumStages) = InfoMaxVal(.Sig1Stg(_looks(0).NumStages), .Sig2Stg(_looks(0).NumStages), .N1(_looks(0).NumStages), .N2(_looks(0).NumStages))
+                .InfoVal(_looks(0).NumStages) = RENLEVO.InfoMaxVal(.Sig1Stg(_looks(0).NumStages), .Sig2Stg(_looks(0).NumStages), .N1(_looks(0).NumStages), .N2(_looks(0).NumStages))
                 ' Max information matches InfoVal here because N1 and N2 at this look are already
                 ' the final sizes.
-                .InfoMaxVal(_looks(0).NumStages) = InfoMaxVal(.Sig1Stg(_looks(0).NumStages), .Sig2Stg(_looks(0).NumStages), .N1(_looks(0).NumStages), .N2(_looks(0).NumStages))
+                .InfoMaxVal(_looks(0).NumStages) = RENLEVO.InfoMaxVal(.Sig1Stg(_looks(0).NumStages), .Sig2Stg(_looks(0).NumStages), .N1(_looks(0).NumStages), .N2(_looks(0).NumStages))
                 If _meanType.tType = GSTwoMeansT_TType.FNCurtailed Then
                     If .N1(_looks(0).NumStages) >= 2 And .N2(_looks(0).NumStages) >= 2 Then
 
@@ -260,8 +260,8 @@ Partial Public NotInheritable Class GSTwoMeansT
                     ' Now We load Final Sample Sizes for the case That Resized Sampled Sizes
                     .FinalN1(j) = _looks(0).N1(_looks(0).NumStages)
                     .FinalN2(j) = _looks(0).N2(_looks(0).NumStages)
-                    .InfoVal(j) = InfoMaxVal(.Sig1Stg(j), .Sig2Stg(j), .N1(j), .N2(j))
-                    .InfoMaxVal(j) = InfoMaxVal(.Sig1K(j), .Sig2K(j), .FinalN1(j), .FinalN2(j))
+                    .InfoVal(j) = RENLEVO.InfoMaxVal(.Sig1Stg(j), .Sig2Stg(j), .N1(j), .N2(j))
+                    .InfoMaxVal(j) = RENLEVO.InfoMaxVal(.Sig1K(j), .Sig2K(j), .FinalN1(j), .FinalN2(j))
                     .InfoPropsAct(j) = _looks(0).InfoPropsAct(j)
                     If _meanType.tType = GSTwoMeansT_TType.FNCurtailed Then
                         If .N1(j) >= 2 And .N2(j) >= 2 Then

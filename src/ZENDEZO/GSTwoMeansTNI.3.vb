@@ -27,7 +27,7 @@ Partial Public NotInheritable Class GSTwoMeansTNI
 				' N1(0) = 100 and proportion 0.5 gives 50.
 				.N1(stage) = .N1(0) * .InfoPropsAct(stage)
 				.N2(stage) = .N2(0) * .InfoPropsAct(stage)
-				.InfoMaxVal(stage) = InfoMaxVal(_looks(0).Sig1K(stage), _looks(0).Sig2K(stage), .N1(0), .N2(0))
+				.InfoMaxVal(stage) = RENLEVO.InfoMaxVal(_looks(0).Sig1K(stage), _looks(0).Sig2K(stage), .N1(0), .N2(0))
 
 				.InfoVal(stage) = .InfoPropsAct(stage) * .InfoMaxVal(stage)
 				If _groupMeanType.tType = 0 Then
@@ -76,7 +76,7 @@ Partial Public NotInheritable Class GSTwoMeansTNI
 							If stage <= look Then
 								.N1(stage) = _looks(stage).M1.N
 								.N2(stage) = _looks(stage).M2.N
-								.InfoVal(stage) = InfoMaxVal(.Sig1Stg(stage), .Sig2Stg(stage), .N1(stage), .N2(stage))
+								.InfoVal(stage) = RENLEVO.InfoMaxVal(.Sig1Stg(stage), .Sig2Stg(stage), .N1(stage), .N2(stage))
 								.InfoMaxVal(stage) = _looks(0).InfoMaxVal(stage)
 								.FinalN2(stage) = .InfoMaxVal(stage) * (((.Sig1K(stage) ^ 2) / sampleRatio) + (.Sig2K(stage) ^ 2))
 								' The split between groups keeps the ratio N2(0) / N1(0) taken
@@ -122,8 +122,8 @@ Partial Public NotInheritable Class GSTwoMeansTNI
 							.N2(stage) = _looks(0).N2(stage)
 							.FinalN1(stage) = _looks(0).N1(_looks(0).NumStages)
 							.FinalN2(stage) = _looks(0).N2(_looks(0).NumStages)
-							.InfoVal(stage) = InfoMaxVal(.Sig1Stg(stage), .Sig2Stg(stage), .N1(stage), .N2(stage))
-							.InfoMaxVal(stage) = InfoMaxVal(.Sig1K(stage), .Sig2K(stage), .FinalN1(stage), .FinalN2(stage))
+							.InfoVal(stage) = RENLEVO.InfoMaxVal(.Sig1Stg(stage), .Sig2Stg(stage), .N1(stage), .N2(stage))
+							.InfoMaxVal(stage) = RENLEVO.InfoMaxVal(.Sig1K(stage), .Sig2K(stage), .FinalN1(stage), .FinalN2(stage))
 							.InfoPropsAct(stage) = _looks(0).InfoPropsAct(stage)
 						End If
 						If _groupMeanType.tType = 0 Then
@@ -173,9 +173,9 @@ Partial Public NotInheritable Class GSTwoMeansTNI
 				.InfoPropsAct(_looks(0).NumStages) = 1.0#
 				.FinalN1(_looks(0).NumStages) = _looks(_looks(0).NumStages).M1.N
 				.FinalN2(_looks(0).NumStages) = _looks(_looks(0).NumStages).M2.N
-				.InfoVal(_looks(0).NumStages) = InfoMaxVal(.Sig1Stg(_looks(0).NumStages), .Sig2Stg(_looks(0).NumStages), .N1(_looks(0).NumStages), .N2(_looks(0).NumStages))
+				.InfoVal(_looks(0).NumStages) = RENLEVO.InfoMaxVal(.Sig1Stg(_looks(0).NumStages), .Sig2Stg(_looks(0).NumStages), .N1(_looks(0).NumStages), .N2(_looks(0).NumStages))
 				' Uses the same inputs as InfoVal, so the final proportion is exactly 1.
-				.InfoMaxVal(_looks(0).NumStages) = InfoMaxVal(.Sig1Stg(_looks(0).NumStages), .Sig2Stg(_looks(0).NumStages), .N1(_looks(0).NumStages), .N2(_looks(0).NumStages))
+				.InfoMaxVal(_looks(0).NumStages) = RENLEVO.InfoMaxVal(.Sig1Stg(_looks(0).NumStages), .Sig2Stg(_looks(0).NumStages), .N1(_looks(0).NumStages), .N2(_looks(0).NumStages))
 				If _groupMeanType.tType = 0 Then
 					If .N1(_looks(0).NumStages) >= 2.0# And .N2(_looks(0).NumStages) >= 2.0# Then
 						variance1 = (.Sig1Stg(_looks(0).NumStages) * .Sig1Stg(_looks(0).NumStages)) / .N1(_looks(0).NumStages)
@@ -195,8 +195,8 @@ Partial Public NotInheritable Class GSTwoMeansTNI
 					.N2(stage) = _looks(0).N2(stage)
 					.FinalN1(stage) = _looks(0).N1(_looks(0).NumStages)
 					.FinalN2(stage) = _looks(0).N2(_looks(0).NumStages)
-					.InfoVal(stage) = InfoMaxVal(.Sig1Stg(stage), .Sig2Stg(stage), .N1(stage), .N2(stage))
-					.InfoMaxVal(stage) = InfoMaxVal(.Sig1K(stage), .Sig2K(stage), .FinalN1(stage), .FinalN2(stage))
+					.InfoVal(stage) = RENLEVO.InfoMaxVal(.Sig1Stg(stage), .Sig2Stg(stage), .N1(stage), .N2(stage))
+					.InfoMaxVal(stage) = RENLEVO.InfoMaxVal(.Sig1K(stage), .Sig2K(stage), .FinalN1(stage), .FinalN2(stage))
 					.InfoPropsAct(stage) = _looks(0).InfoPropsAct(stage)
 					If _groupMeanType.tType = 0 Then
 						If .N1(stage) >= 2.0# And .N2(stage) >= 2.0# Then

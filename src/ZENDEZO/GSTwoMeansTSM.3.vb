@@ -35,7 +35,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                 .N1(Stage) = .N1(0) * .InfoPropsAct(Stage)
                 .N2(Stage) = .N2(0) * .InfoPropsAct(Stage)
 
-                .InfoMaxVal(Stage) = InfoMaxVal(_looks(0).Sig1K(Stage), _looks(0).Sig2K(Stage), .N1(0), .N2(0))
+                .InfoMaxVal(Stage) = RENLEVO.InfoMaxVal(_looks(0).Sig1K(Stage), _looks(0).Sig2K(Stage), .N1(0), .N2(0))
                 .InfoVal(Stage) = .InfoPropsAct(Stage) * .InfoMaxVal(Stage)
 
                 If (MeanType.tType = Reporting.GroupSequentialModule.GSMeanType.tTypes.Students) Then
@@ -89,7 +89,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                 .N1(Stage) = _looks(Stage).M1.N
                                 .N2(Stage) = _looks(Stage).M2.N
 
-                                .InfoVal(Stage) = InfoMaxVal(.Sig1Stg(Stage), .Sig2Stg(Stage), .N1(Stage), .N2(Stage))
+                                .InfoVal(Stage) = RENLEVO.InfoMaxVal(.Sig1Stg(Stage), .Sig2Stg(Stage), .N1(Stage), .N2(Stage))
                                 .InfoMaxVal(Stage) = _looks(0).InfoMaxVal(Stage)
 
                                 ' This solves Sig1^2 / N1 + Sig2^2 / N2 = 1 / InfoMaxVal for N2,
@@ -150,8 +150,8 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                             .N2(Stage) = _looks(0).N2(Stage)
                             .FinalN1(Stage) = _looks(0).N1(_looks(0).NumStages)
                             .FinalN2(Stage) = _looks(0).N2(_looks(0).NumStages)
-                            .InfoVal(Stage) = InfoMaxVal(.Sig1Stg(Stage), .Sig2Stg(Stage), .N1(Stage), .N2(Stage))
-                            .InfoMaxVal(Stage) = InfoMaxVal(.Sig1K(Stage), .Sig2K(Stage), .FinalN1(Stage), .FinalN2(Stage))
+                            .InfoVal(Stage) = RENLEVO.InfoMaxVal(.Sig1Stg(Stage), .Sig2Stg(Stage), .N1(Stage), .N2(Stage))
+                            .InfoMaxVal(Stage) = RENLEVO.InfoMaxVal(.Sig1K(Stage), .Sig2K(Stage), .FinalN1(Stage), .FinalN2(Stage))
                             .InfoPropsAct(Stage) = _looks(0).InfoPropsAct(Stage)
                         End If
 
@@ -211,8 +211,8 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                     .InfoPropsAct(_looks(0).NumStages) = 1
                     .FinalN1(_looks(0).NumStages) = _looks(_looks(0).NumStages).M1.N
                     .FinalN2(_looks(0).NumStages) = _looks(_looks(0).NumStages).M2.N
-                    .InfoVal(_looks(0).NumStages) = InfoMaxVal(.Sig1Stg(_looks(0).NumStages), .Sig2Stg(_looks(0).NumStages), .N1(_looks(0).NumStages), .N2(_looks(0).NumStages))
-                    .InfoMaxVal(_looks(0).NumStages) = InfoMaxVal(.Sig1Stg(_looks(0).NumStages), .Sig2Stg(_looks(0).NumStages), .N1(_looks(0).NumStages), .N2(_looks(0).NumStages))
+                    .InfoVal(_looks(0).NumStages) = RENLEVO.InfoMaxVal(.Sig1Stg(_looks(0).NumStages), .Sig2Stg(_looks(0).NumStages), .N1(_looks(0).NumStages), .N2(_looks(0).NumStages))
+                    .InfoMaxVal(_looks(0).NumStages) = RENLEVO.InfoMaxVal(.Sig1Stg(_looks(0).NumStages), .Sig2Stg(_looks(0).NumStages), .N1(_looks(0).NumStages), .N2(_looks(0).NumStages))
 
                     If (MeanType.tType = Reporting.GroupSequentialModule.GSMeanType.tTypes.Students) Then
                         If (.N1(_looks(0).NumStages) >= 2 And .N2(_looks(0).NumStages) >= 2) Then
@@ -236,8 +236,8 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                         .N2(Stage) = _looks(0).N2(Stage)
                         .FinalN1(Stage) = _looks(0).N1(_looks(0).NumStages)
                         .FinalN2(Stage) = _looks(0).N2(_looks(0).NumStages)
-                        .InfoVal(Stage) = InfoMaxVal(.Sig1Stg(Stage), .Sig2Stg(Stage), .N1(Stage), .N2(Stage))
-                        .InfoMaxVal(Stage) = InfoMaxVal(.Sig1K(Stage), .Sig2K(Stage), .FinalN1(Stage), .FinalN2(Stage))
+                        .InfoVal(Stage) = RENLEVO.InfoMaxVal(.Sig1Stg(Stage), .Sig2Stg(Stage), .N1(Stage), .N2(Stage))
+                        .InfoMaxVal(Stage) = RENLEVO.InfoMaxVal(.Sig1K(Stage), .Sig2K(Stage), .FinalN1(Stage), .FinalN2(Stage))
                         .InfoPropsAct(Stage) = _looks(0).InfoPropsAct(Stage)
 
                         If (MeanType.tType = Reporting.GroupSequentialModule.GSMeanType.tTypes.Students) Then

@@ -92,7 +92,7 @@ Partial Public NotInheritable Class GSTwoProps
                 ' information proportion.
                 _looks(0).N1(Stg) = _looks(0).N1(0) * _looks(0).InfoPropsAct(Stg)
                 _looks(0).N2(Stg) = _looks(0).N2(0) * _looks(0).InfoPropsAct(Stg)
-                _looks(0).InfoMaxVal(Stg) = CalcInfoVal(_looks(0).Sig1K(Stg), _looks(0).Sig2K(Stg), _looks(0).N1(0), _looks(0).N2(0), MeanResults.VarEstType)
+                _looks(0).InfoMaxVal(Stg) = RENLEVO.CalcInfoVal(_looks(0).Sig1K(Stg), _looks(0).Sig2K(Stg), _looks(0).N1(0), _looks(0).N2(0), MeanResults.VarEstType)
                 _looks(0).InfoVal(Stg) = _looks(0).InfoPropsAct(Stg) * _looks(0).InfoMaxVal(Stg)
             Next Stg
             ' Index 0 mirrors the final stage's maximum information.
@@ -124,7 +124,7 @@ Partial Public NotInheritable Class GSTwoProps
                             ' have already reached; later stages are projected.
                             .N1(Stg) = _looks(Stg).M1.N
                             .N2(Stg) = _looks(Stg).M2.N
-                            .InfoVal(Stg) = CalcInfoVal(.Sig1Stg(Stg), .Sig2Stg(Stg), .N1(Stg), .N2(Stg), MeanResults.VarEstType)
+                            .InfoVal(Stg) = RENLEVO.CalcInfoVal(.Sig1Stg(Stg), .Sig2Stg(Stg), .N1(Stg), .N2(Stg), MeanResults.VarEstType)
                             .InfoMaxVal(Stg) = _looks(0).InfoMaxVal(Stg)
                             .FinalN1(Stg) = .InfoMaxVal(Stg) * (.Sig1K(Stg) * (1 - .Sig1K(Stg)) + .Sig2K(Stg) * (1 - .Sig2K(Stg)) * Ratio)
                             .FinalN2(Stg) = .FinalN1(Stg) / Ratio
@@ -167,8 +167,8 @@ Partial Public NotInheritable Class GSTwoProps
                         .N2(Stg) = _looks(0).N2(Stg)
                         .FinalN1(Stg) = _looks(0).N1(_looks(0).NumStages)
                         .FinalN2(Stg) = _looks(0).N2(_looks(0).NumStages)
-                        .InfoVal(Stg) = CalcInfoVal(.Sig1Stg(Stg), .Sig2Stg(Stg), .N1(Stg), .N2(Stg), MeanResults.VarEstType)
-                        .InfoMaxVal(Stg) = CalcInfoVal(.Sig1K(Stg), .Sig2K(Stg), .FinalN1(Stg), .FinalN2(Stg), MeanResults.VarEstType)
+                        .InfoVal(Stg) = RENLEVO.CalcInfoVal(.Sig1Stg(Stg), .Sig2Stg(Stg), .N1(Stg), .N2(Stg), MeanResults.VarEstType)
+                        .InfoMaxVal(Stg) = RENLEVO.CalcInfoVal(.Sig1K(Stg), .Sig2K(Stg), .FinalN1(Stg), .FinalN2(Stg), MeanResults.VarEstType)
                         .InfoPropsAct(Stg) = _looks(0).InfoPropsAct(Stg)
                     End If
                 Next Stg
@@ -206,16 +206,16 @@ Partial Public NotInheritable Class GSTwoProps
                 .InfoPropsAct(_looks(0).NumStages) = 1
                 .FinalN1(_looks(0).NumStages) = _looks(_looks(0).NumStages).M1.N
                 .FinalN2(_looks(0).NumStages) = _looks(_looks(0).NumStages).M2.N
-                .InfoVal(_looks(0).NumStages) = CalcInfoVal(.Sig1Stg(_looks(0).NumStages), .Sig2Stg(_looks(0).NumStages), .N1(_looks(0).NumStages), .N2(_looks(0).NumStages), MeanResults.VarEstType)
-                .InfoMaxVal(_looks(0).NumStages) = CalcInfoVal(.Sig1Stg(_looks(0).NumStages), .Sig2Stg(_looks(0).NumStages), .N1(_looks(0).NumStages), .N2(_looks(0).NumStages), MeanResults.VarEstType)
+                .InfoVal(_looks(0).NumStages) = RENLEVO.CalcInfoVal(.Sig1Stg(_looks(0).NumStages), .Sig2Stg(_looks(0).NumStages), .N1(_looks(0).NumStages), .N2(_looks(0).NumStages), MeanResults.VarEstType)
+                .InfoMaxVal(_looks(0).NumStages) = RENLEVO.CalcInfoVal(.Sig1Stg(_looks(0).NumStages), .Sig2Stg(_looks(0).NumStages), .N1(_looks(0).NumStages), .N2(_looks(0).NumStages), MeanResults.VarEstType)
             Else
                 For Stg = 1 To _looks(0).NumStages
                     .N1(Stg) = _looks(0).N1(Stg)
                     .N2(Stg) = _looks(0).N2(Stg)
                     .FinalN1(Stg) = _looks(0).N1(_looks(0).NumStages)
                     .FinalN2(Stg) = _looks(0).N2(_looks(0).NumStages)
-                    .InfoVal(Stg) = CalcInfoVal(.Sig1Stg(Stg), .Sig2Stg(Stg), .N1(Stg), .N2(Stg), MeanResults.VarEstType)
-                    .InfoMaxVal(Stg) = CalcInfoVal(.Sig1K(Stg), .Sig2K(Stg), .FinalN1(Stg), .FinalN2(Stg), MeanResults.VarEstType)
+                    .InfoVal(Stg) = RENLEVO.CalcInfoVal(.Sig1Stg(Stg), .Sig2Stg(Stg), .N1(Stg), .N2(Stg), MeanResults.VarEstType)
+                    .InfoMaxVal(Stg) = RENLEVO.CalcInfoVal(.Sig1K(Stg), .Sig2K(Stg), .FinalN1(Stg), .FinalN2(Stg), MeanResults.VarEstType)
                     .InfoPropsAct(Stg) = _looks(0).InfoPropsAct(Stg)
                 Next Stg
             End If

@@ -81,7 +81,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
             For Index As Integer = 1 To .NumStages
                 .N1(Index) = .N1(0) * .InfoPropsAct(Index)
                 .N2(Index) = .N2(0) * .InfoPropsAct(Index)
-                .InfoMaxVal(Index) = CalcInfoVal(_looks(0).Sig1K(Index), _looks(0).Sig2K(Index), .N1(0), .N2(0), _meanType.VarEstType)
+                .InfoMaxVal(Index) = RENLEVO.CalcInfoVal(_looks(0).Sig1K(Index), _looks(0).Sig2K(Index), .N1(0), .N2(0), _meanType.VarEstType)
 
                 .InfoVal(Index) = .InfoPropsAct(Index) * .InfoMaxVal(Index)
             Next
@@ -110,7 +110,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
                         If Index <= StageIndex Then
                             .N1(Index) = _looks(Index).M1.N
                             .N2(Index) = _looks(Index).M2.N
-                            .InfoVal(Index) = CalcInfoVal(.Sig1Stg(Index), .Sig2Stg(Index), .N1(Index), .N2(Index), _meanType.VarEstType)
+                            .InfoVal(Index) = RENLEVO.CalcInfoVal(.Sig1Stg(Index), .Sig2Stg(Index), .N1(Index), .N2(Index), _meanType.VarEstType)
 
                             .InfoMaxVal(Index) = _looks(0).InfoMaxVal(Index)
 
@@ -160,9 +160,9 @@ Partial Public NotInheritable Class GSTwoPropsSM
                         .N2(Index) = _looks(0).N2(Index)
                         .FinalN1(Index) = _looks(0).N1(_looks(0).NumStages)
                         .FinalN2(Index) = _looks(0).N2(_looks(0).NumStages)
-                        .InfoVal(Index) = CalcInfoVal(.Sig1Stg(Index), .Sig2Stg(Index), .N1(Index), .N2(Index), _meanType.VarEstType)
+                        .InfoVal(Index) = RENLEVO.CalcInfoVal(.Sig1Stg(Index), .Sig2Stg(Index), .N1(Index), .N2(Index), _meanType.VarEstType)
 
-                        .InfoMaxVal(Index) = CalcInfoVal(.Sig1K(Index), .Sig2K(Index), .FinalN1(Index), .FinalN2(Index), _meanType.VarEstType)
+                        .InfoMaxVal(Index) = RENLEVO.CalcInfoVal(.Sig1K(Index), .Sig2K(Index), .FinalN1(Index), .FinalN2(Index), _meanType.VarEstType)
                         .InfoPropsAct(Index) = _looks(0).InfoPropsAct(Index)
                     End If
                 Next
@@ -202,17 +202,17 @@ Partial Public NotInheritable Class GSTwoPropsSM
                 .FinalN1(_looks(0).NumStages) = _looks(_looks(0).NumStages).M1.N
                 .FinalN2(_looks(0).NumStages) = _looks(_looks(0).NumStages).M2.N
 
-                .InfoVal(_looks(0).NumStages) = CalcInfoVal(.Sig1Stg(_looks(0).NumStages), .Sig2Stg(_looks(0).NumStages), .N1(_looks(0).NumStages), .N2(_looks(0).NumStages), _meanType.VarEstType)
+                .InfoVal(_looks(0).NumStages) = RENLEVO.CalcInfoVal(.Sig1Stg(_looks(0).NumStages), .Sig2Stg(_looks(0).NumStages), .N1(_looks(0).NumStages), .N2(_looks(0).NumStages), _meanType.VarEstType)
 
-                .InfoMaxVal(_looks(0).NumStages) = CalcInfoVal(.Sig1Stg(_looks(0).NumStages), .Sig2Stg(_looks(0).NumStages), .N1(_looks(0).NumStages), .N2(_looks(0).NumStages), _meanType.VarEstType)
+                .InfoMaxVal(_looks(0).NumStages) = RENLEVO.CalcInfoVal(.Sig1Stg(_looks(0).NumStages), .Sig2Stg(_looks(0).NumStages), .N1(_looks(0).NumStages), .N2(_looks(0).NumStages), _meanType.VarEstType)
             Else
                 For Index As Integer = 1 To _looks(0).NumStages
                     .N1(Index) = _looks(0).N1(Index)
                     .N2(Index) = _looks(0).N2(Index)
                     .FinalN1(Index) = _looks(0).N1(_looks(0).NumStages)
                     .FinalN2(Index) = _looks(0).N2(_looks(0).NumStages)
-                    .InfoVal(Index) = CalcInfoVal(.Sig1Stg(Index), .Sig2Stg(Index), .N1(Index), .N2(Index), _meanType.VarEstType)
-                    .InfoMaxVal(Index) = CalcInfoVal(.Sig1K(Index), .Sig2K(Index), .FinalN1(Index), .FinalN2(Index), _meanType.VarEstType)
+                    .InfoVal(Index) = RENLEVO.CalcInfoVal(.Sig1Stg(Index), .Sig2Stg(Index), .N1(Index), .N2(Index), _meanType.VarEstType)
+                    .InfoMaxVal(Index) = RENLEVO.CalcInfoVal(.Sig1K(Index), .Sig2K(Index), .FinalN1(Index), .FinalN2(Index), _meanType.VarEstType)
 
                     .InfoPropsAct(Index) = _looks(0).InfoPropsAct(Index)
                 Next
