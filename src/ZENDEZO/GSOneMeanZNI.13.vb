@@ -68,16 +68,16 @@ Partial Public NotInheritable Class GSOneMeanZNI
 
         A.NumGroups = 1
         ReDim A.GroupName(A.NumGroups)
-        A.GroupName(1) = LLL.GRP & " 1"
+        A.GroupName(1) = StringTable.ReadString(121486) & " 1"
         A.EditInteractive = _panelObjects(iPlot).V(0)
         A.Overlay = 0
         A.Labels.XVar = "Sample Size"
-        A.Labels.YVar = ZStat
-        A.Labels.T = ZStats
+        A.Labels.YVar = StringTable.ReadString(567892)
+        A.Labels.T = StringTable.ReadString(567922)
         A.DataLabelVar = 0
         A.Labels.X = A.Labels.XVar
         A.Labels.Y = A.Labels.YVar
-        A.Labels.T1 = NONE
+        A.Labels.T1 = ""
         A.OutMsg = A.Labels.T
 
         A.Labels.SetTextLabels(0, 0, 0)
@@ -260,16 +260,16 @@ Partial Public NotInheritable Class GSOneMeanZNI
 
         A.NumGroups = 1
         ReDim A.GroupName(A.NumGroups)
-        A.GroupName(1) = LLL.GRP & " 1"
+        A.GroupName(1) = StringTable.ReadString(121486) & " 1"
         A.EditInteractive = _panelObjects(iPlot).V(0)
         A.Overlay = 0
-        A.Labels.XVar = InfoStr
-        A.Labels.YVar = ZStat
-        A.Labels.T = ZStats
+        A.Labels.XVar = StringTable.ReadString(193437)
+        A.Labels.YVar = StringTable.ReadString(567892)
+        A.Labels.T = StringTable.ReadString(567922)
         A.DataLabelVar = 0
         A.Labels.X = A.Labels.XVar
         A.Labels.Y = A.Labels.YVar
-        A.Labels.T1 = NONE
+        A.Labels.T1 = ""
         A.OutMsg = A.Labels.T
 
         A.Labels.SetTextLabels(0, 0, 0)

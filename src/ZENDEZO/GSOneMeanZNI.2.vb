@@ -855,9 +855,9 @@ Partial Public NotInheritable Class GSOneMeanZNI
                     ' The second call copies the results back, so Del(1) of each look holds the
                     ' bounds read below.
                     Dim Looka(LookCount + 1) As GroupSequentialModule.LookType
-                    Boundary1(LookCount + 1, 1.0, Looks, Looka)
+                    CopyLooks(LookCount + 1, 1.0, Looks, Looka)
                     PowerBoundaryTools.ApplySpendingTablesRepeat(Looka, _panelFrm)
-                    Boundary1(LookCount + 1, 1.0, Looka, Looks)
+                    CopyLooks(LookCount + 1, 1.0, Looka, Looks)
 
                     For _currentStage = 0 To Seed
                         For jj As Integer = 1 To Looks(_currentStage).NumStages
@@ -869,9 +869,9 @@ Partial Public NotInheritable Class GSOneMeanZNI
 
                 Case 2
                     Dim Looka(LookCount + 1) As GroupSequentialModule.LookType
-                    Boundary1(LookCount + 1, 1.0, Looks, Looka)
+                    CopyLooks(LookCount + 1, 1.0, Looks, Looka)
                     PowerBoundaryTools.ApplySpendingTablesRepeat(Looka, _panelFrm)
-                    Boundary1(LookCount + 1, 1.0, Looka, Looks)
+                    CopyLooks(LookCount + 1, 1.0, Looka, Looks)
 
                     For _currentStage = 0 To Seed
                         For jj As Integer = 0 To Looks(_currentStage).NumStages
