@@ -808,11 +808,11 @@ Partial Public NotInheritable Class GSTwoSurvSM
             Dim lookA(LookCount + 1) As GroupSequentialModule.LookType
 
             ' The second call passes the same arguments with source and target swapped.
-            PrepareLooks(LookCount + 1, 1, _looks, lookA)
+            CopyLooks(LookCount + 1, 1, _looks, lookA)
 
             PowerBoundaryTools.ApplySpendingTablesRepeat(lookA, _panelForm)
 
-            PrepareLooks(LookCount + 1, 1, lookA, _looks)
+            CopyLooks(LookCount + 1, 1, lookA, _looks)
 
             For _currentStage = 0 To _minTick
                For k As Integer = 1 To _looks(_currentStage).NumStages
@@ -826,11 +826,11 @@ Partial Public NotInheritable Class GSTwoSurvSM
             'look table array
             Dim lookA(LookCount + 1) As GroupSequentialModule.LookType
 
-            PrepareLooks(LookCount + 1, 1, _looks, lookA)
+            CopyLooks(LookCount + 1, 1, _looks, lookA)
 
             PowerBoundaryTools.ApplySpendingTablesRepeat(lookA, _panelForm)
 
-            PrepareLooks(LookCount + 1, 1, lookA, _looks)
+            CopyLooks(LookCount + 1, 1, lookA, _looks)
 
             For _currentStage = 0 To _minTick
                For k As Integer = 0 To _looks(_currentStage).NumStages
