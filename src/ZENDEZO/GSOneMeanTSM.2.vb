@@ -552,9 +552,9 @@ Partial Public NotInheritable Class GSOneMeanTSM
 					' UpDown copies into a working array, the spending tables are applied there,
 					' and the result is copied back. Bounds are then read from Del(1), the design
 					' delta.
-					UpDown(_lookCount + 1, 1.0, _looks, upperLooks)
+					CopyLooks(_lookCount + 1, 1.0, _looks, upperLooks)
 					Call PowerBoundaryTools.ApplySpendingTablesRepeat(upperLooks, Panel)
-					UpDown(_lookCount + 1, 1.0, upperLooks, _looks)
+					CopyLooks(_lookCount + 1, 1.0, upperLooks, _looks)
 
 					For _currentStage = 0 To LeftMargin
 						For KK = 1 To _looks(_currentStage).NumStages
@@ -566,9 +566,9 @@ Partial Public NotInheritable Class GSOneMeanTSM
 
 				Case 2
 					ReDim upperLooks(_lookCount + 1)
-					UpDown(_lookCount + 1, 1.0, _looks, upperLooks)
+					CopyLooks(_lookCount + 1, 1.0, _looks, upperLooks)
 					Call PowerBoundaryTools.ApplySpendingTablesRepeat(upperLooks, Panel)
-					UpDown(_lookCount + 1, 1.0, upperLooks, _looks)
+					CopyLooks(_lookCount + 1, 1.0, upperLooks, _looks)
 
 					For _currentStage = 0 To LeftMargin
 						' This design starts at index 0, unlike the others. Both lower bounds take
@@ -590,8 +590,8 @@ Partial Public NotInheritable Class GSOneMeanTSM
 					ReDim lowerLooks(_lookCount + 1)
 					' Upper and lower sides are computed as separate working arrays, each with the
 					' 2.0 argument, and spending tables are applied to each.
-					tUpTo(_lookCount + 1, 2.0, _looks, upperLooks)
-					tDown(_lookCount + 1, 2.0, _looks, lowerLooks)
+					CopyLooks(_lookCount + 1, 2.0, _looks, upperLooks)
+					CopyHarmLooks(_lookCount + 1, 2.0, _looks, lowerLooks)
 					Call PowerBoundaryTools.ApplySpendingTablesRepeat(upperLooks, Panel)
 					Call PowerBoundaryTools.ApplySpendingTablesRepeat(lowerLooks, Panel)
 
@@ -646,8 +646,8 @@ Partial Public NotInheritable Class GSOneMeanTSM
 				Case 4
 					ReDim upperLooks(_lookCount + 1)
 					ReDim futilityLooks(_lookCount + 1)
-					tUpTo(_lookCount + 1, 1.0, _looks, upperLooks)
-					ptsf(_lookCount + 1, 1.0, _looks, futilityLooks)
+					CopyLooks(_lookCount + 1, 1.0, _looks, upperLooks)
+					CopyFutilityLooks(_lookCount + 1, 1.0, _looks, futilityLooks)
 
 					' One entry per look, all starting at 0. The spending routines read it, and
 					' the overlap search in the two-sided designs raises entries one at a time.
@@ -698,8 +698,8 @@ Partial Public NotInheritable Class GSOneMeanTSM
 				Case 5
 					ReDim upperLooks(_lookCount + 1)
 					ReDim futilityLooks(_lookCount + 1)
-					tUpTo(_lookCount + 1, 2.0, _looks, upperLooks)
-					ptsf(_lookCount + 1, 2.0, _looks, futilityLooks)
+					CopyLooks(_lookCount + 1, 2.0, _looks, upperLooks)
+					CopyFutilityLooks(_lookCount + 1, 2.0, _looks, futilityLooks)
 
 					ReDim GroupIndexes(_looks(0).NumStages)
 					For StageNumber = 0 To _looks(0).NumStages
@@ -760,10 +760,10 @@ Partial Public NotInheritable Class GSOneMeanTSM
 					ReDim futilityLooks(_lookCount + 1)
 					ReDim lowerLooks(_lookCount + 1)
 					ReDim lowerFutilityLooks(_lookCount + 1)
-					tUpTo(_lookCount + 1, 2.0, _looks, upperLooks)
-					ptsf(_lookCount + 1, 2.0, _looks, futilityLooks)
-					tDown(_lookCount + 1, 2.0, _looks, lowerLooks)
-					ptsl(_lookCount + 1, 2.0, _looks, lowerFutilityLooks)
+					CopyLooks(_lookCount + 1, 2.0, _looks, upperLooks)
+					CopyFutilityLooks(_lookCount + 1, 2.0, _looks, futilityLooks)
+					CopyHarmLooks(_lookCount + 1, 2.0, _looks, lowerLooks)
+					CopyHarmFutilityLooks(_lookCount + 1, 2.0, _looks, lowerFutilityLooks)
 
 					ReDim GroupIndexes(_looks(0).NumStages)
 					For StageNumber = 0 To _looks(0).NumStages
@@ -867,8 +867,8 @@ Partial Public NotInheritable Class GSOneMeanTSM
 				Case 7
 					ReDim upperLooks(_lookCount + 1)
 					ReDim futilityLooks(_lookCount + 1)
-					tUpTo(_lookCount + 1, 1.0, _looks, upperLooks)
-					ptsf(_lookCount + 1, 1.0, _looks, futilityLooks)
+					CopyLooks(_lookCount + 1, 1.0, _looks, upperLooks)
+					CopyFutilityLooks(_lookCount + 1, 1.0, _looks, futilityLooks)
 
 					ReDim GroupIndexes(_looks(0).NumStages)
 					For StageNumber = 0 To _looks(0).NumStages
@@ -913,8 +913,8 @@ Partial Public NotInheritable Class GSOneMeanTSM
 				Case 8
 					ReDim upperLooks(_lookCount + 1)
 					ReDim futilityLooks(_lookCount + 1)
-					tUpTo(_lookCount + 1, 2.0, _looks, upperLooks)
-					ptsf(_lookCount + 1, 2.0, _looks, futilityLooks)
+					CopyLooks(_lookCount + 1, 2.0, _looks, upperLooks)
+					CopyFutilityLooks(_lookCount + 1, 2.0, _looks, futilityLooks)
 
 					ReDim GroupIndexes(_looks(0).NumStages)
 					For StageNumber = 0 To _looks(0).NumStages
@@ -970,10 +970,10 @@ Partial Public NotInheritable Class GSOneMeanTSM
 					ReDim futilityLooks(_lookCount + 1)
 					ReDim lowerLooks(_lookCount + 1)
 					ReDim lowerFutilityLooks(_lookCount + 1)
-					tUpTo(_lookCount + 1, 2.0, _looks, upperLooks)
-					ptsf(_lookCount + 1, 2.0, _looks, futilityLooks)
-					tDown(_lookCount + 1, 2.0, _looks, lowerLooks)
-					ptsl(_lookCount + 1, 2.0, _looks, lowerFutilityLooks)
+					CopyLooks(_lookCount + 1, 2.0, _looks, upperLooks)
+					CopyFutilityLooks(_lookCount + 1, 2.0, _looks, futilityLooks)
+					CopyHarmLooks(_lookCount + 1, 2.0, _looks, lowerLooks)
+					CopyHarmFutilityLooks(_lookCount + 1, 2.0, _looks, lowerFutilityLooks)
 
 					ReDim GroupIndexes(_looks(0).NumStages)
 					For StageNumber = 0 To _looks(0).NumStages
