@@ -107,6 +107,7 @@ Private InputMode As Enums._InputType
 Private ColumnWidth As Integer
 Private RowHeight As Integer
 Private InterimLook As Integer
+Private ColumnSpan As Integer
 Private _lastLook As Integer
 Private _currentStage As Integer
 Private _lookIndex As Integer

@@ -1,6 +1,9 @@
 Namespace ZENDEZO
 Partial Public NotInheritable Class GSTwoSurvSM
 
+    ''' <summary>Set to 1 before each break pair's sample sizes.</summary>
+    Private _callMode As Integer
+
     ''' <summary>
     ''' The plot settings the group sequential charts pass, with the values the sibling procedures
     ''' pass directly: plot type 3 against information and 4 against time, crossing lines 3 for
