@@ -522,7 +522,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 
 			' Each stage's boundaries are computed against the design record in _looks(0).
 			For MeanProp = 1 To _looks(0).NumStages
-				ComputeBoundaries(_looks(0), _looks(MeanProp))
+				CopyLookSettings(_looks(0), _looks(MeanProp))
 			Next MeanProp
 
 			' Only looks 0 to LeftMargin (the stages with data) get fresh NominalLevel, LoBndZ and
