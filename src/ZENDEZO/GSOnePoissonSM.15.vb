@@ -17,5 +17,13 @@ Partial Public NotInheritable Class GSOnePoissonSM
         End If
     End Function
 
+    ''' <summary>
+    ''' Statistical information of one Poisson rate with n subjects, n / rate, the form that the
+    ''' stage table inverts for the final sample size (FinalN1 = info * rate).
+    ''' </summary>
+    Private Function SS(ByVal rate As Double, ByVal n As Double) As Double
+        Return n / rate
+    End Function
+
 End Class
 End Namespace
