@@ -833,7 +833,7 @@ Partial Public NotInheritable Class GSOneMeanZNI
 
             ' Each look is integrated against the design held in look 0.
             For i As Integer = 1 To Looks(0).NumStages
-                GSIntegrate(Looks(0), Looks(i))
+                CopyLookSettings(Looks(0), Looks(i))
             Next
 
             ' Lower bounds and nominal levels for all four boundaries are sized by each look's own

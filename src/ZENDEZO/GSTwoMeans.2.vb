@@ -500,7 +500,7 @@ Partial Public NotInheritable Class GSTwoMeans
         Next CL
 
         For Look As Integer = 1 To _looks(0).NumStages
-            ResultsGsUpdate(_looks(0), _looks(Look))
+            CopyLookSettings(_looks(0), _looks(Look))
         Next Look
 
         ' Nominal levels and lower bounds are sized per stage for each stage up to the last data

@@ -528,7 +528,7 @@ Namespace ZENDEZO
 				' Each look's z-values are derived against look 0, which holds the design
 				' settings.
 				For Stg As Integer = 1 To _looks(0).NumStages
-					InputZValuesTNI(_looks(0), _looks(Stg))
+					CopyLookSettings(_looks(0), _looks(Stg))
 				Next
 
 				' ReDim without Preserve clears any earlier contents. Every look therefore starts

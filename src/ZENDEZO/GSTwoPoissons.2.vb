@@ -546,7 +546,7 @@ Partial Public NotInheritable Class GSTwoPoissons
 
         For I As Integer = 1 To _looks(0).NumStages
 
-            SubRptOutput(_looks(0), _looks(I))
+            CopyLookSettings(_looks(0), _looks(I))
 
         Next I
 

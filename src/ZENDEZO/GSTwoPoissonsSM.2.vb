@@ -550,7 +550,7 @@ Partial Public NotInheritable Class GSTwoPoissonsSM
         Next
 
         For i = 1 To _looks(0).NumStages
-            ReSetMaxBnds(_looks(0), _looks(i))
+            CopyLookSettings(_looks(0), _looks(i))
         Next
 
         ' ReDim without Preserve resets NominalLevel and LoBndZ for looks 0 to _tickCount, so

@@ -595,7 +595,7 @@ Namespace ZENDEZO
             Next
 
             For i = 1 To _looks(0).NumStages
-                Call BinFSTCol(_looks(0), _looks(i))
+                Call CopyLookSettings(_looks(0), _looks(i))
             Next
 
             ' ReDim without Preserve clears NominalLevel and LoBndZ for every look before the

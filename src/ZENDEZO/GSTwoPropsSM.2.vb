@@ -573,7 +573,7 @@ Namespace ZENDEZO
             Next k
 
             For k As Integer = 1 To _looks(0).NumStages
-                CalculateDeltas(_looks(0), _looks(k))
+                CopyLookSettings(_looks(0), _looks(k))
             Next k
 
             ' ReDim clears any earlier values, so these arrays must be sized before the boundary
