@@ -85,12 +85,12 @@ Partial Public NotInheritable Class GSOneMeanZSM
 		ReDim SpParms.GSParms.OrigLabel (9)
 		ReDim SpParms.GSParms.ActiveLabel (9)
 		SpParms.GSParms.OrigLabel(1) = "Efficacy (Z)"
-		SpParms.GSParms.OrigLabel(2) = LbTBC1 'Lower TBC Bound
-		SpParms.GSParms.OrigLabel(3) = LbTBC2 'Upper TBC Bound
+		SpParms.GSParms.OrigLabel(2) = StringTable.ReadString(190569) 'Lower TBC Bound
+		SpParms.GSParms.OrigLabel(3) = StringTable.ReadString(190598) 'Upper TBC Bound
 		SpParms.GSParms.OrigLabel(4) = "Futility (Z)"
 		SpParms.GSParms.OrigLabel(5) = "Futility TBC Bound"
 		SpParms.GSParms.OrigLabel(6) = " Information"
-		SpParms.GSParms.OrigLabel(7) = LbSamp
+		SpParms.GSParms.OrigLabel(7) = StringTable.ReadString(568004)
 		' Designs 1 and 4 relabel slot 2, and designs 7 and 4 relabel slot 4. Design 4 therefore
 		' gets both changes.
 		If Looks(0).GSDesign = 1 Or Looks(0).GSDesign = 4 Then
@@ -244,12 +244,12 @@ Partial Public NotInheritable Class GSOneMeanZSM
 		ReDim SpParms.GSParms.OrigLabel (9)
 		ReDim SpParms.GSParms.ActiveLabel (9)
 		SpParms.GSParms.OrigLabel(1) = "Efficacy (Z)"
-		SpParms.GSParms.OrigLabel(2) = LbTBC1 'Lower TBC Bound
-		SpParms.GSParms.OrigLabel(3) = LbTBC2 'Upper TBC Bound
+		SpParms.GSParms.OrigLabel(2) = StringTable.ReadString(190569) 'Lower TBC Bound
+		SpParms.GSParms.OrigLabel(3) = StringTable.ReadString(190598) 'Upper TBC Bound
 		SpParms.GSParms.OrigLabel(4) = "Futility (Z)"
 		SpParms.GSParms.OrigLabel(5) = "Futility TBC Bound"
 		SpParms.GSParms.OrigLabel(6) = " Information"
-		SpParms.GSParms.OrigLabel(7) = LbSamp
+		SpParms.GSParms.OrigLabel(7) = StringTable.ReadString(568004)
 		If Looks(0).GSDesign = 1 Or Looks(0).GSDesign = 4 Then
 			SpParms.GSParms.OrigLabel(2) = "Upper TBC Prob"
 		End If
