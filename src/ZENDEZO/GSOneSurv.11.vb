@@ -139,7 +139,7 @@ Partial Public NotInheritable Class GSOneSurv
 
 		ReDim Plot1.GSParms.LineUpDown(9)
 		
-		DrawGroupSeq(Plot1)
+		LabelDirection(Plot1)
 		
 		
 		For i = 1 To Looks(0).NumStages
@@ -331,7 +331,7 @@ Partial Public NotInheritable Class GSOneSurv
 		
 		ReDim Plot1.GSParms.LineUpDown(9)
 		
-		DrawGroupSeq(Plot1)
+		LabelDirection(Plot1)
 		
 		
 		For i = 1 To Looks(0).NumStages
