@@ -833,7 +833,7 @@ Partial Public NotInheritable Class GSOneMeanZNI
 
             ' Each look is integrated against the design held in look 0.
             For i As Integer = 1 To Looks(0).NumStages
-                GSIntegrate(Looks(0), Looks(i))
+                CopyLookSettings(Looks(0), Looks(i))
             Next
 
             ' Lower bounds and nominal levels for all four boundaries are sized by each look's own
@@ -855,9 +855,9 @@ Partial Public NotInheritable Class GSOneMeanZNI
                     ' The second call copies the results back, so Del(1) of each look holds the
                     ' bounds read below.
                     Dim Looka(LookCount + 1) As GroupSequentialModule.LookType
-                    Boundary1(LookCount + 1, 1.0, Looks, Looka)
+                    CopyLooks(LookCount + 1, 1.0, Looks, Looka)
                     PowerBoundaryTools.ApplySpendingTablesRepeat(Looka, _panelFrm)
-                    Boundary1(LookCount + 1, 1.0, Looka, Looks)
+                    CopyLooks(LookCount + 1, 1.0, Looka, Looks)
 
                     For _currentStage = 0 To Seed
                         For jj As Integer = 1 To Looks(_currentStage).NumStages
@@ -869,9 +869,9 @@ Partial Public NotInheritable Class GSOneMeanZNI
 
                 Case 2
                     Dim Looka(LookCount + 1) As GroupSequentialModule.LookType
-                    Boundary1(LookCount + 1, 1.0, Looks, Looka)
+                    CopyLooks(LookCount + 1, 1.0, Looks, Looka)
                     PowerBoundaryTools.ApplySpendingTablesRepeat(Looka, _panelFrm)
-                    Boundary1(LookCount + 1, 1.0, Looka, Looks)
+                    CopyLooks(LookCount + 1, 1.0, Looka, Looks)
 
                     For _currentStage = 0 To Seed
                         For jj As Integer = 0 To Looks(_currentStage).NumStages
@@ -890,8 +890,8 @@ Partial Public NotInheritable Class GSOneMeanZNI
                     Dim Lookb(LookCount + 1) As GroupSequentialModule.LookType
                     ' BE and BH are computed as separate boundaries in their own working arrays,
                     ' each with factor 2.0.
-                    CopyLooksForBE(LookCount + 1, 2.0, Looks, Looka)
-                    CopyLooksForBH(LookCount + 1, 2.0, Looks, Lookb)
+                    CopyLooks(LookCount + 1, 2.0, Looks, Looka)
+                    CopyHarmLooks(LookCount + 1, 2.0, Looks, Lookb)
                     PowerBoundaryTools.ApplySpendingTablesRepeat(Looka, _panelFrm)
                     PowerBoundaryTools.ApplySpendingTablesRepeat(Lookb, _panelFrm)
 
@@ -945,8 +945,8 @@ Partial Public NotInheritable Class GSOneMeanZNI
                 Case 4
                     Dim Looka(LookCount + 1) As GroupSequentialModule.LookType
                     Dim Lookb(LookCount + 1) As GroupSequentialModule.LookType
-                    CopyLooksForBE(LookCount + 1, 1.0, Looks, Looka)
-                    CopyLooksForBFE(LookCount + 1, 1.0, Looks, Lookb)
+                    CopyLooks(LookCount + 1, 1.0, Looks, Looka)
+                    CopyFutilityLooks(LookCount + 1, 1.0, Looks, Lookb)
 
                     ' Orders starts at 0 for every stage. The one-sided futility designs never
                     ' raise it.
@@ -990,8 +990,8 @@ Partial Public NotInheritable Class GSOneMeanZNI
                 Case 5
                     Dim Looka(LookCount + 1) As GroupSequentialModule.LookType
                     Dim Lookb(LookCount + 1) As GroupSequentialModule.LookType
-                    CopyLooksForBE(LookCount + 1, 2.0, Looks, Looka)
-                    CopyLooksForBFE(LookCount + 1, 2.0, Looks, Lookb)
+                    CopyLooks(LookCount + 1, 2.0, Looks, Looka)
+                    CopyFutilityLooks(LookCount + 1, 2.0, Looks, Lookb)
 
                     ReDim Orders(Looks(0).NumStages)
                     For Index = 0 To Looks(0).NumStages
@@ -1050,10 +1050,10 @@ Partial Public NotInheritable Class GSOneMeanZNI
                     Dim Lookb(LookCount + 1) As GroupSequentialModule.LookType
                     Dim Lookc(LookCount + 1) As GroupSequentialModule.LookType
                     Dim Lookd(LookCount + 1) As GroupSequentialModule.LookType
-                    CopyLooksForBE(LookCount + 1, 2.0, Looks, Looka)
-                    CopyLooksForBFE(LookCount + 1, 2.0, Looks, Lookb)
-                    CopyLooksForBH(LookCount + 1, 2.0, Looks, Lookc)
-                    CopyLooksForBFH(LookCount + 1, 2.0, Looks, Lookd)
+                    CopyLooks(LookCount + 1, 2.0, Looks, Looka)
+                    CopyFutilityLooks(LookCount + 1, 2.0, Looks, Lookb)
+                    CopyHarmLooks(LookCount + 1, 2.0, Looks, Lookc)
+                    CopyHarmFutilityLooks(LookCount + 1, 2.0, Looks, Lookd)
 
                     ReDim Orders(Looks(0).NumStages)
                     For Index = 0 To Looks(0).NumStages
@@ -1149,8 +1149,8 @@ Partial Public NotInheritable Class GSOneMeanZNI
                 Case 7
                     Dim Looka(LookCount + 1) As GroupSequentialModule.LookType
                     Dim Lookb(LookCount + 1) As GroupSequentialModule.LookType
-                    CopyLooksForBE(LookCount + 1, 1.0, Looks, Looka)
-                    CopyLooksForBFE(LookCount + 1, 1.0, Looks, Lookb)
+                    CopyLooks(LookCount + 1, 1.0, Looks, Looka)
+                    CopyFutilityLooks(LookCount + 1, 1.0, Looks, Lookb)
 
                     ReDim Orders(Looks(0).NumStages)
                     For Index = 0 To Looks(0).NumStages
@@ -1191,8 +1191,8 @@ Partial Public NotInheritable Class GSOneMeanZNI
                 Case 8
                     Dim Looka(LookCount + 1) As GroupSequentialModule.LookType
                     Dim Lookb(LookCount + 1) As GroupSequentialModule.LookType
-                    CopyLooksForBE(LookCount + 1, 2.0, Looks, Looka)
-                    CopyLooksForBFE(LookCount + 1, 2.0, Looks, Lookb)
+                    CopyLooks(LookCount + 1, 2.0, Looks, Looka)
+                    CopyFutilityLooks(LookCount + 1, 2.0, Looks, Lookb)
 
                     ReDim Orders(Looks(0).NumStages)
                     For Index = 0 To Looks(0).NumStages
@@ -1245,10 +1245,10 @@ Partial Public NotInheritable Class GSOneMeanZNI
                     Dim Lookb(LookCount + 1) As GroupSequentialModule.LookType
                     Dim Lookc(LookCount + 1) As GroupSequentialModule.LookType
                     Dim Lookd(LookCount + 1) As GroupSequentialModule.LookType
-                    CopyLooksForBE(LookCount + 1, 2.0, Looks, Looka)
-                    CopyLooksForBFE(LookCount + 1, 2.0, Looks, Lookb)
-                    CopyLooksForBH(LookCount + 1, 2.0, Looks, Lookc)
-                    CopyLooksForBFH(LookCount + 1, 2.0, Looks, Lookd)
+                    CopyLooks(LookCount + 1, 2.0, Looks, Looka)
+                    CopyFutilityLooks(LookCount + 1, 2.0, Looks, Lookb)
+                    CopyHarmLooks(LookCount + 1, 2.0, Looks, Lookc)
+                    CopyHarmFutilityLooks(LookCount + 1, 2.0, Looks, Lookd)
 
                     ReDim Orders(Looks(0).NumStages)
                     For Index = 0 To Looks(0).NumStages
