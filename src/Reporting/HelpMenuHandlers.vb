@@ -198,7 +198,7 @@ Namespace Reporting
             ' With no item selected, the integrated favourites drop-down is opened instead.
             If selectedindex = -1 Then
 
-                My.Forms.FavoritesForm.RecentSessions_Favorites_DropDownOpenIntegrated()
+                My.Forms.FavoritesFrm.ShowFavoritesDialog()
                 Exit Sub
             End If
 
@@ -236,7 +236,7 @@ Namespace Reporting
                 Dim bResults As Boolean
                 bResults = RangeSolver.OpenPanel(DataSheetNumber)
             ElseIf DataSheetNumber = -1 Then
-                My.Forms.FavoritesForm.RecentSessions_Favorites_DropDownOpenIntegrated()
+                My.Forms.FavoritesFrm.ShowFavoritesDialog()
             Else
                 GlobalSettings.OpenPanels(Math.Abs(DataSheetNumber)).LoadProcs()
             End If
@@ -399,17 +399,17 @@ Namespace Reporting
                         HelpLauncher.OpenHelpTopic("References", 0)
                         Exit Sub
                     Case My.Forms.GrdFrm.Menu_Help_LicenseKey.Name, My.Forms.PanelForm.Menu_Help_LicenseKey.Name
-                        My.Forms.RegistrationForm.ShowLicenseDialog()
+                        My.Forms.RegistrationFrm.ShowRegistration()
                         Exit Sub
                     Case My.Forms.GrdFrm.Menu_Help_PurchaseInfo.Name, My.Forms.PanelForm.Menu_Help_PurchaseInfo.Name
                         OpenHelpTarget(HelpTarget.PurchaseInfo)
                         Exit Sub
 
                     Case My.Forms.GrdFrm.Menu_Help_Citation.Name
-                        My.Forms.CitationForm.ShowCitation()
+                        My.Forms.HowToCiteFrm.ShowMe()
                         Exit Sub
                     Case My.Forms.GrdFrm.GetMenuItem10().Name
-                        My.Forms.ContactUsForm.ShowContact()
+                        My.Forms.ContactUsFrm.ShowMe()
                         Exit Sub
                     Case My.Forms.GrdFrm.Menu_Help_Support.Name, My.Forms.PanelForm.Menu_Help_Support.Name
                         OpenHelpTarget(HelpTarget.Support)
@@ -418,10 +418,10 @@ Namespace Reporting
                         LicenseNotice.CheckExpiryAsync(False)
                         Exit Sub
                     Case My.Forms.GrdFrm.Menu_Help_About.Name, My.Forms.PanelForm.Menu_Help_About.Name
-                        My.Forms.AboutForm.ShowAbout()
+                        My.Forms.AboutFrm.ShowAboutDialog()
                         Exit Sub
                     Case My.Forms.GrdFrm.GetMenuItem11().Name
-                        My.Forms.HelpSystemUpdaterForm.ShowUpdater()
+                        My.Forms.HelpSystemUpdaterFrm.ShowDialogIfEnabled()
                         Exit Sub
                     Case My.Forms.GrdFrm.GetMenuItem9().Name, My.Forms.PanelForm.GetMenuItem9().Name
                         Dim bTmp As GettingStartedFrm = My.Forms.GettingStartedFrm
@@ -510,7 +510,7 @@ Namespace Reporting
             End Try
         End Sub
         Public Sub ShowPrimaryForm()
-            My.Forms.CitationForm.Show()
+            My.Forms.HowToCiteFrm.Show()
         End Sub
         ''' <summary>
         ''' Maps each target to an address and opens it with the shell's default handler. Targets
