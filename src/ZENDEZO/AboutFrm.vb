@@ -20,7 +20,7 @@ Public NotInheritable Class AboutFrm
 
     Private Sub ButtonRegistration_Click(sender As Object, e As System.EventArgs) Handles ButtonRegistration.Click
         'Call Registration Form
-        My.Forms.RegisterFrm.ShowMe()
+        My.Forms.RegistrationFrm.ShowRegistration()
         ' Registration may change the user and license, so the labels are refreshed after that
         ' form returns.
         LabelAboutUpdate()
