@@ -41,7 +41,7 @@ Partial Public NotInheritable Class DendroFrm
                         DendrogramRenderer.SetLabelTypes(_dendro)
                 End Select
 
-                Call UpdateDendroDisplay()
+                Call RunAnalysis()
             End If
         End If
     End Sub
@@ -115,12 +115,12 @@ Partial Public NotInheritable Class DendroFrm
                     _dendro.Axis(1).LogFormat = _dendro.Axis(0).LogFormat
 
                 Case GetComboSlot01().Name
-                    ScoreUpdate(1)
+                    pMainTabsUpdateRules(1)
 
             End Select
 
             ' The redraw runs for every combo routed here, including names no case matches.
-            Call UpdateDendroDisplay()
+            Call RunAnalysis()
 
         End If
     End Sub
@@ -143,7 +143,7 @@ Partial Public NotInheritable Class DendroFrm
         _dendroIndex3 = 0
 
         Cursor.Current = Cursors.Default
-        Call UpdateDendroDisplay()
+        Call RunAnalysis()
     End Sub
 
     Private Sub OnOpenFileClick(sender As Object, e As EventArgs)
@@ -171,7 +171,7 @@ Partial Public NotInheritable Class DendroFrm
                 Call InitializeDendroControls()
                 _dendroIndex3 = 0
 
-                Call UpdateDendroDisplay()
+                Call RunAnalysis()
                 TextFileReader.Close()
 
             End If
@@ -247,7 +247,7 @@ Partial Public NotInheritable Class DendroFrm
         Dim ButtonName As String
         ButtonName = Control_SB.Name
 
-        Call UpdateDendroDisplay()
+        Call RunAnalysis()
     End Sub
 
     Private Sub OnSplitButtonClicked(sender As Object, e As EventArgs)
@@ -257,7 +257,7 @@ Partial Public NotInheritable Class DendroFrm
         Dim ButtonName As String
 
         ButtonName = Control_SB.Name
-        Call UpdateDendroDisplay()
+        Call RunAnalysis()
     End Sub
 
     Private Sub OnSplitButtonDropDown(sender As Object, e As EventArgs)
@@ -369,7 +369,7 @@ Partial Public NotInheritable Class DendroFrm
 
         End Select
 
-        Call UpdateDendroDisplay()
+        Call RunAnalysis()
     End Sub
 
 End Class

@@ -107,7 +107,7 @@ Partial Public NotInheritable Class DendroFrm
 			AxisHelper.ShowLineStyleDialog(ColorName, Me.SplitAction, _dendro.Dendro.NonClusterLine, _dendro.Dendro.NonClusterLineAddEnds, FormType)
 		End If
 		' Every click saves an edit copy after any dialog has changed _dendro.
-		SaveEditCopy()
+		RunAnalysis()
 	End Sub
 	''*************************************************************
 	''
@@ -138,7 +138,7 @@ Partial Public NotInheritable Class DendroFrm
 			PlotRenderer3.UpdateSplitButtonImage(1, Index, Me.SecondarySplitButton, _dendro.Legend.Fill)
 		End If
 		' Runs for every sender, including names that match no branch.
-		SaveEditCopy()
+		RunAnalysis()
 	End Sub
 	''*************************************************************
 	''
@@ -161,7 +161,7 @@ Partial Public NotInheritable Class DendroFrm
 			_chartIndex = 559
 			PlotRenderer3.EditFill(Me.PrintSplitButton, _dendro.Dendro.NonClusterFill, FormType)
 		End If
-		SaveEditCopy()
+		RunAnalysis()
 	End Sub
 	''*************************************************************
 	''
@@ -187,7 +187,7 @@ Partial Public NotInheritable Class DendroFrm
 			AxisHelper.LoadSymbolStructureByIndex(Index, _dendro.ExtraSymbols.Group(ValueTag))
 			PlotFormFactory.DrawSymbolImage(3, _dendro.ExtraSymbols.Group(ValueTag), Me.SplitButton1.Image)
 		End If
-		SaveEditCopy()
+		RunAnalysis()
 	End Sub
 	''*************************************************************
 	''
@@ -218,7 +218,7 @@ Partial Public NotInheritable Class DendroFrm
 			_chartIndex = 47
 			_dendroCount1 = PlotType
 		End If
-		SaveEditCopy()
+		RunAnalysis()
 	End Sub
 	''*************************************************************
 	''

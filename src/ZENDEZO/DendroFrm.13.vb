@@ -318,7 +318,7 @@ Partial Public NotInheritable Class DendroFrm
 		End Select
 		' Runs after every branch, including unmatched indexes, so the window is refreshed even
 		' when nothing was restored.
-		ResetChanges()
+		RunAnalysis()
 	End Sub
 	
 End Class

@@ -392,8 +392,8 @@ Partial Public NotInheritable Class DendroFrm
             PlotRenderer3.DrawLinePreview(0, lineButton, .Line)
             SplitButtonA = lineButton
             PopulateVerticalLabelList(_dendro.NumLines - 1)
-            SetupColors()
-            SetupSizes()
+            pEverythingExceptLabelsTab()
+            RunAnalysis()
 
         End With
     End Sub
@@ -414,7 +414,7 @@ Partial Public NotInheritable Class DendroFrm
             GetSpinBox1().Value = .Rotation(.LayType)
             GetSpinBox2().Value = .ShiftV(.LayType)
             GetSpinBox3().Value = .ShiftH(.LayType)
-            SetupSizes()
+            RunAnalysis()
 
         End With
     End Sub

@@ -132,8 +132,8 @@ Partial Public NotInheritable Class DendroFrm
                 SpinBoxThird().Value = .VerticalSpace
                 ' The first re-evaluation runs only before the chart is loaded. The second runs on
                 ' every selection.
-                If Not _isDendroLoaded Then Call ReEvaluateSymbolLegend()
-                Call ReEvaluateSymbolLegend2()
+                If Not _isDendroLoaded Then Call pExtraSymbols()
+                Call RunAnalysis()
             End With
         End If
     End Sub

@@ -203,7 +203,7 @@ Partial Public NotInheritable Class DendroFrm
 		' BuildExtraLines takes the line count, the line array, the add-ends setting and all four
 		' extra grid lines in one call. Keep ShowExtraLines after it.
 		Call Reporting.PlotFormFactory.BuildExtraLines(_dendro.NumExtraLines, _dendro.ExtraLines, _dendro.ExtraLineAddEnds, _dendro.GridLine1(0), _dendro.GridLine2(0), _dendro.GridLine1(1), _dendro.GridLine2(1))
-		Call ShowExtraLines()
+		Call pUpdateLegendLines()
 
 		Call SetCheckBoxState(CheckBoxNc21, PanelNc4, _dendro.Axis(0).Line.Active)
 		Call SetCheckBoxState(CheckBoxNc20, Panel07, _dendro.Axis(1).Line.Active)
@@ -270,8 +270,8 @@ Partial Public NotInheritable Class DendroFrm
 		Call WireButtonClick(ButtonSlot15)
 		Call WireButtonClick(ButtonSlot14)
 
-		Call PopulateExtraDisplayList(0)
-		Call PopulateExtraLabelList(0)
+		Call pUpdateLegendsTab(0)
+		Call pUpdateGraphsTab(0)
 
 		Call SetCheckBoxState(PlotAreaFrameCheck, PlotAreaFramePanel, _dendro.PD.ShowBackgroundFrame)
 		Call SetCheckBoxState(PlotAreaFillCheck, PlotAreaFillPanel, _dendro.PD.ShowBackgroundFill)
@@ -363,7 +363,7 @@ Partial Public NotInheritable Class DendroFrm
 
 		' UpdateLegendControls runs after the legend check boxes, title combos, fill and frame are
 		' loaded, and before the legend spin boxes and combo indexes below.
-		Call UpdateLegendControls()
+		Call pCheckDefaultCaptions()
 
 		Call SetSpinBoxValue(DepthSpinBox, _dendro.Ex.Cutoff)
 		Call SetSpinBoxValue(FontSizeSpinBox, _dendro.Ex.NumRows)
@@ -419,7 +419,7 @@ Partial Public NotInheritable Class DendroFrm
 
 		' LegendsWithinLegend runs after all legend combo indexes are set, including
 		' ActiveOnlyIfMultiGroups.
-		Call LegendsWithinLegend()
+		Call pFontsEverywhere()
 
 		' PanelNine is enabled exactly when VLabWidthSource is nonzero, that is, when item 0 of
 		' the width-source combo is not the selection.
@@ -478,9 +478,9 @@ Partial Public NotInheritable Class DendroFrm
 
 		' These three calls come after every legend control above has been loaded, so they see the
 		' complete legend state for this load.
-		Call CopyLegendToFloating()
-		Call CopyExtraLegendToLegend()
-		Call ConvertExtraLegendToDefault()
+		Call pUpdateMainLines()
+		Call pInitialize()
+		Call pExtraSymbols()
 
 		' These four boxes are cleared on each load rather than filled from _dendro.
 		Call SetTextBoxValue(0, TextBoxD, "")

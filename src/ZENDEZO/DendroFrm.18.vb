@@ -81,7 +81,7 @@ Partial Public NotInheritable Class DendroFrm
                 Reporting.ChartHelpers.ShowAndRestoreForm(My.Forms.MetaDisplayFrm)
         End Select
         Reporting.ImageFactory.WriteValue(Reporting.ImageFactory.GridArea.Default2, Reporting.StringTable.ReadString(47435), Reporting.StringTable.ReadString(47450), CStr(Reporting.GlobalSettings.PlotHeight), True)
-        RefreshPlot()
+        RunAnalysis()
     End Sub
 
 #Region "Dragbar"

@@ -160,9 +160,9 @@ Partial Public NotInheritable Class DendroFrm
         End If
 
         _dendroName = LITERAL_39
-        FillActiveGraphicsElement()
+        pSetUpTopLabels()
 
-        FixedSplitterPanel1()
+        pMoveTabDown()
 
         StyleMapper.AttachHoverHandlers(Me, StyleMapper.ControlPosition.Primary)
 
@@ -222,7 +222,7 @@ Partial Public NotInheritable Class DendroFrm
         _isInitialized = True
 
         _dendroIndex3 = 0
-        ResetMode()
+        RunAnalysis()
 
         Cursor.Current = Cursors.Default
 
@@ -245,7 +245,7 @@ Partial Public NotInheritable Class DendroFrm
     Private Sub DendroFrm_Resize(sender As Object, e As EventArgs)
 
         If _isInitialized Then
-            ResetMode()
+            RunAnalysis()
         End If
 
     End Sub
@@ -254,7 +254,7 @@ Partial Public NotInheritable Class DendroFrm
 
         If _isInitialized Then
             Dim ctlName As String = CType(sender, NumericUpDown).Name
-            ResetMode()
+            RunAnalysis()
         End If
 
     End Sub

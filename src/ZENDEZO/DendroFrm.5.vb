@@ -376,7 +376,7 @@ Partial Public NotInheritable Class DendroFrm
         End Select
 
         ' The chart is redrawn exactly once per change, whichever case ran.
-        ChangeChartWithChk()
+        RunAnalysis()
 
     End Sub
 

@@ -474,7 +474,7 @@ Namespace ZENDEZO
                 End Select
 
                 ' The refresh is skipped only when a move was refused above.
-                If DoIt Then Call PopCondition_Start()
+                If DoIt Then Call RunAnalysis()
             End If
         End Sub
 #End Region

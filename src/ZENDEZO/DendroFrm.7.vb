@@ -118,32 +118,32 @@ Partial Public NotInheritable Class DendroFrm
 					' Every grid-line text edit rebuilds the extra lines from all four grid lines,
 					' then SetExtras runs on the rebuilt set. The rebuild must come first.
 					Reporting.PlotFormFactory.BuildExtraLines(_dendro.NumExtraLines, _dendro.ExtraLines, _dendro.ExtraLineAddEnds, _dendro.GridLine1(0), _dendro.GridLine2(0), _dendro.GridLine1(1), _dendro.GridLine2(1))
-					SetExtras()
+					pUpdateLegendLines()
 
 				Case Line1T2.Name
 					With _dendro.GridLine2(0)
 						.Txt = Line1T2.Text
 					End With
 					Reporting.PlotFormFactory.BuildExtraLines(_dendro.NumExtraLines, _dendro.ExtraLines, _dendro.ExtraLineAddEnds, _dendro.GridLine1(0), _dendro.GridLine2(0), _dendro.GridLine1(1), _dendro.GridLine2(1))
-					SetExtras()
+					pUpdateLegendLines()
 
 				Case Line2T1.Name
 					With _dendro.GridLine1(1)
 						.Txt = Line2T1.Text
 					End With
 					Reporting.PlotFormFactory.BuildExtraLines(_dendro.NumExtraLines, _dendro.ExtraLines, _dendro.ExtraLineAddEnds, _dendro.GridLine1(0), _dendro.GridLine2(0), _dendro.GridLine1(1), _dendro.GridLine2(1))
-					SetExtras()
+					pUpdateLegendLines()
 
 				Case Line2T2.Name
 					With _dendro.GridLine2(1)
 						.Txt = Line2T2.Text
 					End With
 					Reporting.PlotFormFactory.BuildExtraLines(_dendro.NumExtraLines, _dendro.ExtraLines, _dendro.ExtraLineAddEnds, _dendro.GridLine1(0), _dendro.GridLine2(0), _dendro.GridLine1(1), _dendro.GridLine2(1))
-					SetExtras()
+					pUpdateLegendLines()
 
 			End Select
 			' Redraws after any combo edit, even one whose name matches no case.
-			ReflectChanges()
+			RunAnalysis()
 		End If
 	End Sub
 	
@@ -153,7 +153,7 @@ Partial Public NotInheritable Class DendroFrm
 		If _isInitialized Then
 			TheName = CType(eventSender, System.Windows.Forms.ComboBox).Name
 			
-			ReflectChanges()
+			RunAnalysis()
 		End If
 	End Sub
 	
@@ -188,7 +188,7 @@ Partial Public NotInheritable Class DendroFrm
 						GetPanelThree().Enabled = True
 					End If
 					
-					ReflectChanges()
+					RunAnalysis()
 				End If
 				
 			Case CheckedListFirst().Name
@@ -202,7 +202,7 @@ Partial Public NotInheritable Class DendroFrm
 						GetPanelEleven().Enabled = True
 					End If
 					
-					ReflectChanges()
+					RunAnalysis()
 				End If
 			Case CheckedListFourth().Name
 				
@@ -217,7 +217,7 @@ Partial Public NotInheritable Class DendroFrm
 				End If
 				' The vertical label list is rebuilt after each line toggle, before the redraw.
 				PopulateVerticalLabelList(_dendro.NumLines - 1)
-				ReflectChanges()
+				RunAnalysis()
 				
 			Case CheckedListFifth().Name
 				
@@ -228,8 +228,8 @@ Partial Public NotInheritable Class DendroFrm
 					_dendro.ExtraSymbols.Ref(eventArgs.index + 1).Active = 1
 					GetPanel2().Enabled = True
 				End If
-				FillInExtraSymbolList()
-				ReflectChanges()
+				pExtraSymbols()
+				RunAnalysis()
 				
 			Case CheckedListSixth().Name
 				
@@ -240,7 +240,7 @@ Partial Public NotInheritable Class DendroFrm
 					_dendro.Labs.Comments(eventArgs.index + 1).Active = 1
 					GetPanel1().Enabled = True
 				End If
-				ReflectChanges()
+				RunAnalysis()
 				
 		End Select
 	End Sub

@@ -76,7 +76,7 @@ Partial Public NotInheritable Class DendroFrm
         End If
 
         ' Every saved change triggers a full redraw.
-        PlotTree()
+        RunAnalysis()
     End Sub
 End Class
 End Namespace

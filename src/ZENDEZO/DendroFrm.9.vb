@@ -157,7 +157,7 @@ Partial Public NotInheritable Class DendroFrm
             End Select
             ' Every change triggers a full redraw, including a change to a box with no matching
             ' Case.
-            Replot_Dendro()
+            RunAnalysis()
 
         End If
 
@@ -261,7 +261,7 @@ Partial Public NotInheritable Class DendroFrm
                     Case Else
 
                 End Select
-                Replot_Dendro()
+                RunAnalysis()
             End If
         End If
     End Sub

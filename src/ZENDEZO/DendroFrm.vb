@@ -640,5 +640,25 @@ Partial Public NotInheritable Class DendroFrm
     ''' removed from TabPages, this field still points to it.
     ''' </summary>
     Private _tabPageCurrent As System.Windows.Forms.TabPage
+    ''' <summary>
+    ''' String-table texts the load and the settings-file dialogs read, at the same offsets the
+    ''' sibling plot dialogs use in the same places (button caption, metafile name stems, the
+    ''' empty-settings marker, the width-source prefix and the settings-file filter).
+    ''' </summary>
+    Private Shared ReadOnly LITERAL_35 As String = StringTable.ReadString(44165)
+    Private Shared ReadOnly LITERAL_36 As String = StringTable.ReadString(47322)
+    Private Shared ReadOnly LITERAL_37 As String = StringTable.ReadString(47331)
+    Private Shared ReadOnly LITERAL_39 As String = StringTable.ReadString(149698)
+    Private Shared ReadOnly LITERAL_41 As String = StringTable.ReadString(47352)
+    Private Shared ReadOnly LITERAL_43 As String = StringTable.ReadString(47361)
+    Private Shared ReadOnly AllFilter As String = StringTable.ReadString(152347)
+
+    ''' <summary>
+    ''' Called for layout sections 0 and 1 once every grid setting is loaded, before
+    ''' RefreshGridButtons, which sets the grid controls' state itself; the double dendrogram
+    ''' dialog has no step here, so a section needs no further work.
+    ''' </summary>
+    Private Sub UpdateLayoutSection(ByVal Section As Integer)
+    End Sub
 End Class
 End Namespace
