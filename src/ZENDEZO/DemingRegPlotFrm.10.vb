@@ -122,7 +122,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 
         End Select
         ' Runs after every accepted edit, including the Case Else path.
-        DenLabelTextChange()
+        CheckFormCode()
     End Sub
 
 End Class

@@ -173,7 +173,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 			End If
 			' This redraw runs after every enabled change, even when the sender's name matches no
 			' branch and nothing was stored.
-			SetGraphExamples()
+			CheckFormCode()
 		End If
 	End Sub
 

@@ -103,7 +103,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                     Plot.Legend.Position = 10
             End Select
 
-            DisplayCurrent()
+            CheckFormCode()
         End If
     End Sub
 
@@ -231,7 +231,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 		End Select
 
 		' This runs after every handled change, and also for a combo whose name matches no case.
-		DisplayCurrent()
+		CheckFormCode()
 
 	End Sub
 
@@ -252,7 +252,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
         InitializeControls()
         _loadingDepth = 0
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
-        DisplayCurrent()
+        CheckFormCode()
 
 	End Sub
 
@@ -300,7 +300,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 				Call InitializeControls()
 				_loadingDepth = 0
 
-				DisplayCurrent()
+				CheckFormCode()
 
 				sr.Close()
 			End If

@@ -202,7 +202,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
     End Select
 
     ' This runs after every selection, even when no case matched.
-    ConstructFontScript()
+    CheckFormCode()
 
   End Sub
 

@@ -148,7 +148,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                 SplitButton1 = CType(btn, RenlevoControls.SplitButton)
         End Select
         ' This runs for every sender, including one that matches no case.
-        PlotBtnsDefineSave()
+        CheckFormCode()
     End Sub
 
     Private Sub ResetLineStyle(ByVal d As Object, ByVal e As System.EventArgs)
@@ -186,7 +186,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                 Reporting.PlotRenderer3.UpdateSplitButtonImage(1, index, sb, Plot.Line45Fill)
                 SplitButton23 = sb
         End Select
-        PlotBtnsDefineSave()
+        CheckFormCode()
     End Sub
 
     ''' <summary>
@@ -215,7 +215,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                 Reporting.PlotRenderer3.EditFill(btn, Plot.Line45Fill, LineDrawMode)
                 SplitButton23 = CType(btn, RenlevoControls.SplitButton)
         End Select
-        PlotBtnsDefineSave()
+        CheckFormCode()
     End Sub
 
     Private Sub ResetFillColor(ByVal d As Object, ByVal e As System.EventArgs)
@@ -242,7 +242,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                 ' symbol.
                 Reporting.PlotFormFactory.DrawSymbolImage(3, Plot.ExtraSymbols.Group(SymbolNumber), GetSplitButton22().Image)
         End Select
-        PlotBtnsDefineSave()
+        CheckFormCode()
     End Sub
 
     Private Sub HandleSymbolImageClick(sender As System.Object, e As System.EventArgs)
@@ -258,7 +258,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                 Reporting.PlotRenderer3.EditSymbol(Plot.ExtraSymbols.Group(index), Reporting.StringTable.ReadString(56079) & index.ToString(), LineDrawMode)
                 Reporting.PlotFormFactory.DrawSymbolImage(3, Plot.ExtraSymbols.Group(index), GetSplitButton22().Image)
         End Select
-        PlotBtnsDefineSave()
+        CheckFormCode()
     End Sub
 
     Private Sub ResetSymbolImage(ByVal d As Object, ByVal e As System.EventArgs)

@@ -119,7 +119,7 @@ Partial Public Class DemingRegPlotFrm
             SpinBox2.Value = CDec(.ShiftV(.LayType))
             SpinBox3.Value = CDec(.ShiftH(.LayType))
 
-            ShowMInfo()
+            CheckFormCode()
          End With
       End If
    End Sub
@@ -226,7 +226,7 @@ Partial Public Class DemingRegPlotFrm
             SpinBox24.Value = CDec(.Width)
             SpinBox32.Value = CDec(.Length)
             SpinBox02.Value = CDec(.VerticalSpace)
-            ShowMInfo()
+            CheckFormCode()
          End With
       End If
    End Sub
@@ -352,7 +352,7 @@ Partial Public Class DemingRegPlotFrm
             End If
             SpinBox04.Value = CDec(.VerticalSpace)
             ' While _flagD is set, the options display is not refreshed.
-            If Not _flagD Then DisplayOptions()
+            If Not _flagD Then UpdateSymbolLegend()
          End With
       End If
    End Sub
@@ -412,7 +412,7 @@ Partial Public Class DemingRegPlotFrm
       _valueU = 0
       ' _valueU has been cleared for finished and cancelled draws alike. The info panel is
       ' refreshed only when _valueV is 1.
-      If _valueV = 1 Then ShowMInfo()
+      If _valueV = 1 Then CheckFormCode()
       ' The PDF export sits outside the cancel check, so it also runs after a cancelled draw.
       If _flagB Then
          If PathHelper.IsEmptyName(_plotInput.SPL.MetaFileName) <> 0 Then

@@ -211,7 +211,7 @@ Namespace ZENDEZO
             ' PopulateExtraLineList. That way the list is filled from the extra lines as rebuilt
             ' from the count, the add-ends flags and the four grid lines.
             PlotFormFactory.BuildExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), Plot.GridLine2(0), Plot.GridLine1(1), Plot.GridLine2(1))
-            PopulateExtraLineList()
+            FillSigLineList()
             BindCheckBox(CheckBox15, Panel04, Plot.Axis(0).Line.Active)
             BindCheckBox(CheckBox142, Panel1, Plot.Axis(1).Line.Active)
             BindCheckBox(CheckBox26, Panel163, Plot.Axis(2).Line.Active)
@@ -554,7 +554,7 @@ Namespace ZENDEZO
             ' The legend entries are filled and the legend options refreshed only after every
             ' legend setting above is bound, so both read the loaded values.
             FillLegendItems()
-            UpdateLegendOptions()
+            UpdateSymbolLegend()
             BindButtonClick(Button11A)
             BindButtonClick(Button102)
             BindButtonClick(Button12A)

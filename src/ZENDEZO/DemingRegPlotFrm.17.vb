@@ -456,7 +456,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 
         ' Runs after every code, including one with no matching Case, so the boxes are hidden even
         ' when nothing was restored.
-        HideAllGhostedSelectionBoxes()
+        CheckFormCode()
 
     End Sub
 #End Region

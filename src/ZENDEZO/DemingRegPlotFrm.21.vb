@@ -230,7 +230,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                 End With
         End Select
         ImageFactory.cmdPPlotMBGRB_Display(ImageFactory.GridArea.Default2, StringTable.ReadString(47435), StringTable.ReadString(47450), CStr(GlobalSettings.PlotHeight), True)
-        UpdatePlot()
+        CheckFormCode()
     End Sub
 
     Private Sub OnPerformButtonClick(ByVal sender As Object, ByVal e As System.EventArgs)

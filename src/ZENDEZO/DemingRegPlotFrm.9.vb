@@ -101,22 +101,22 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 				' BuildExtraLines always gets all four grid-line entries, not just the edited one.
 				' ReOrderAddLine runs only after that rebuild.
 				BuildExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), Plot.GridLine2(0), Plot.GridLine1(1), Plot.GridLine2(1))
-				ReOrderAddLine()
+				FillSigLineList()
 			ElseIf CtrlName = ComboBox50.Name Then
 				Plot.GridLine2(0).Txt = ComboBox50.Text
 				BuildExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), Plot.GridLine2(0), Plot.GridLine1(1), Plot.GridLine2(1))
-				ReOrderAddLine()
+				FillSigLineList()
 			ElseIf CtrlName = ComboBox52.Name Then
 				Plot.GridLine1(1).Txt = ComboBox52.Text
 				BuildExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), Plot.GridLine2(0), Plot.GridLine1(1), Plot.GridLine2(1))
-				ReOrderAddLine()
+				FillSigLineList()
 			ElseIf CtrlName = ComboBox51.Name Then
 				Plot.GridLine2(1).Txt = ComboBox51.Text
 				BuildExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), Plot.GridLine2(0), Plot.GridLine1(1), Plot.GridLine2(1))
-				ReOrderAddLine()
+				FillSigLineList()
 			End If
 			' Any name reaching this handler redraws the report, even one matching no branch.
-			OutputReportCmd()
+			CheckFormCode()
 		End If
 	End Sub
 
@@ -141,7 +141,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 					GetPanel16().Enabled = True
 				End If
 			End With
-			OutputReportCmd()
+			CheckFormCode()
 		ElseIf CtrlName = GetCheckedListBox01().Name Then
 			Dim Ta As Integer = GroupIndexes(e.Index + 1)
 			' Positions mapping outside 1 to NumTLab change nothing and do not redraw.
@@ -158,7 +158,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 						GetPanel072().Enabled = True
 					End If
 				End With
-				OutputReportCmd()
+				CheckFormCode()
 			End If
 		ElseIf CtrlName = GetCheckedListBox03().Name Then
 			Dim vr As Integer = _indexArrayC(e.Index + 1)
@@ -174,7 +174,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 						ReadPanel05().Enabled = True
 					End If
 				End With
-				OutputReportCmd()
+				CheckFormCode()
 			End If
 		ElseIf CtrlName = GetCheckedListBox02().Name Then
 			Dim sl As Integer = _indexArrayB(e.Index + 1)
@@ -189,7 +189,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 						ReadPanel30().Enabled = True
 					End If
 				End With
-				OutputReportCmd()
+				CheckFormCode()
 			End If
 		ElseIf CtrlName = GetCheckedListBox05().Name Then
 			Dim ALines() As ActiveLineStructure = Plot.Line
@@ -203,7 +203,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 			End If
 			' The vertical label list is rebuilt after a line is switched on or off.
 			PopulateVLabelList(Plot.NumLines - 1)
-			OutputReportCmd()
+			CheckFormCode()
 		ElseIf CtrlName = GetCheckedListBox06().Name Then
 			Dim SymRefs() As SymbolRefStructure = Plot.ExtraSymbols.Ref
 			If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
@@ -214,8 +214,8 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 				GetPanel42().Enabled = True
 			End If
 			' SetSymbolDp runs after each symbol toggle, before the redraw.
-			SetSymbolDp()
-			OutputReportCmd()
+			UpdateSymbolLegend()
+			CheckFormCode()
 		ElseIf CtrlName = GetCheckedListBox07().Name Then
 			Dim Comments() As TextLineStructure = Plot.Labs.Comments
 			If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
@@ -225,7 +225,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 				Comments(e.Index + 1).Active = 1
 				GetPanel33().Enabled = True
 			End If
-			OutputReportCmd()
+			CheckFormCode()
 		End If
 
 	End Sub

@@ -238,7 +238,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 
     LoadCaptions()
 
-    SetInitialSplitterValues()
+    ChangeDisplayProps()
 
     StyleMapper.AttachHoverHandlers(Me, StyleMapper.ControlPosition.Primary)
 
@@ -301,7 +301,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
     _eventsEnabled = True
     _loadingDepth = 0
 
-    AssignCheckBoxesToolTips()
+    CheckFormCode()
 
     Windows.Forms.Cursor.Current = Cursors.Default
 
