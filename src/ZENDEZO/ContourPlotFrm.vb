@@ -879,7 +879,7 @@ Partial Public NotInheritable Class ContourPlotFrm
     Friend _gradientStructure As GradientStructure
     Friend _lineGroups As LineGroupsStructure
     Friend _fillGroups As FillGroupsStructure
-    Friend LineEnds As LineAddEndsType
+    Friend _lineAddEnds As LineAddEndsType
     Friend _numberFormatStructure As NumberFormatStructure
     Friend _intSetting6 As Integer
     Friend _metaType As MetaType
