@@ -95,7 +95,7 @@ Namespace ZENDEZO
 			TextBoxTwo = txt
 
 			If Not _boolSetting3 Then
-				AddHandler GetSpinBox13().ValueChanged, AddressOf SpinBox13ValueChanged
+				AddHandler GetSpinBox13().ValueChanged, AddressOf Trans_ValueChanged
 			End If
 
 			chk = CheckBox1

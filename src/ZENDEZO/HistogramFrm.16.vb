@@ -197,7 +197,7 @@ Partial Public NotInheritable Class HistogramFrm
 
     Private Sub SetComboBoxSelectedIndex(ByRef d As ComboBoxNC, e As String, g As Integer)
         If Not _boolSetting3 Then
-            AddHandler d.SelectedIndexChanged, AddressOf OnComboSelectionChanged
+            AddHandler d.SelectedIndexChanged, AddressOf HistoType_SelectedIndexChanged
             ' The list is filled only on first load, so later calls change only the selection and
             ' keep the items from the first fill.
             ChartHelpers.FillComboFromDelimited(d, e)
@@ -342,9 +342,9 @@ Partial Public NotInheritable Class HistogramFrm
 
     Private Sub SetRadioGroupChecked(ByRef d As RadioButtonNC, ByRef e As RadioButtonNC, ByRef g As RadioButtonNC, ByRef i As Integer)
         If Not _boolSetting3 Then
-            AddHandler d.CheckedChanged, AddressOf OnFormatSourceChanged
-            AddHandler e.CheckedChanged, AddressOf OnFormatSourceChanged
-            AddHandler g.CheckedChanged, AddressOf OnFormatSourceChanged
+            AddHandler d.CheckedChanged, AddressOf BinType_CheckedChanged
+            AddHandler e.CheckedChanged, AddressOf BinType_CheckedChanged
+            AddHandler g.CheckedChanged, AddressOf BinType_CheckedChanged
         End If
         ' An i outside 0–2 leaves all three radios as they are.
         Select Case i
