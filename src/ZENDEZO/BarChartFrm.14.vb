@@ -18,13 +18,13 @@ Partial Public NotInheritable Class BarChartFrm
             ' The handlers are attached before the Checked assignments below, so setting the
             ' radios from the settings already raises OnFormatSourceChanged. This also happens on
             ' later calls, when the handlers are already attached.
-            AddHandler RadioButtonNC4.CheckedChanged, AddressOf OnFormatSourceChanged
-            AddHandler RadioButtonNC3.CheckedChanged, AddressOf OnFormatSourceChanged
-            AddHandler RadioButtonNC2.CheckedChanged, AddressOf OnFormatSourceChanged
-            AddHandler RadioButtonNC1.CheckedChanged, AddressOf OnFormatSourceChanged
-            AddHandler LineRadio.CheckedChanged, AddressOf OnFormatSourceChanged
-            AddHandler PieRadio.CheckedChanged, AddressOf OnFormatSourceChanged
-            AddHandler BarRadio.CheckedChanged, AddressOf OnFormatSourceChanged
+            AddHandler RadioButtonNC4.CheckedChanged, AddressOf Radio_PercDone_CheckedChanged
+            AddHandler RadioButtonNC3.CheckedChanged, AddressOf Radio_PercDone_CheckedChanged
+            AddHandler RadioButtonNC2.CheckedChanged, AddressOf Radio_PercDone_CheckedChanged
+            AddHandler RadioButtonNC1.CheckedChanged, AddressOf Radio_PercDone_CheckedChanged
+            AddHandler LineRadio.CheckedChanged, AddressOf Radio_PercDone_CheckedChanged
+            AddHandler PieRadio.CheckedChanged, AddressOf Radio_PercDone_CheckedChanged
+            AddHandler BarRadio.CheckedChanged, AddressOf Radio_PercDone_CheckedChanged
         End If
         ' Only Bar and Dot are mapped. Any other value leaves both radio buttons as they were, and
         ' UpdateBarOrDotView then reads that state.
@@ -88,8 +88,8 @@ Partial Public NotInheritable Class BarChartFrm
         SetComboSelection(ComboBoxNC2, StringTable.ReadString(89569), Chart.DataLabelPosition)
 
         If Not _isLoaded Then
-            AddHandler FirstRadioButton.CheckedChanged, AddressOf OnFormatSourceChanged
-            AddHandler SecondRadioButton.CheckedChanged, AddressOf OnFormatSourceChanged
+            AddHandler FirstRadioButton.CheckedChanged, AddressOf Radio_PercDone_CheckedChanged
+            AddHandler SecondRadioButton.CheckedChanged, AddressOf Radio_PercDone_CheckedChanged
         End If
         ' The mapping is reversed from the control order. Orientation 1 checks FirstRadioButton
         ' and 0 checks SecondRadioButton. Other values change neither button.
@@ -505,8 +505,8 @@ Partial Public NotInheritable Class BarChartFrm
         InitSpinBox(SpinBox2, Chart.Ex.NumGroups)
         InitSpinBox(ThirdSpinBox, Chart.Ex.NumSubGroups)
         If Not _isLoaded Then
-            AddHandler RadioButton106.CheckedChanged, AddressOf OnFormatSourceChanged
-            AddHandler RadioButton104.CheckedChanged, AddressOf OnFormatSourceChanged
+            AddHandler RadioButton106.CheckedChanged, AddressOf Radio_PercDone_CheckedChanged
+            AddHandler RadioButton104.CheckedChanged, AddressOf Radio_PercDone_CheckedChanged
         End If
         ' Panel092 is enabled only when Custom is 1. Values other than 0 and 1 leave both radios
         ' and the panel unchanged.
