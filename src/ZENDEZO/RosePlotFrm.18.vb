@@ -15,13 +15,13 @@ Partial Public NotInheritable Class RosePlotFrm
         ' existing subscription. If this block ran twice, each handler would be attached twice,
         ' and every list or button event would run its handler twice.
         If Not _handlersActive Then
-            AddHandler Me.GetCheckedList3().SelectedIndexChanged, AddressOf Me.OnCheckedList3Selected
+            AddHandler Me.GetCheckedList3().SelectedIndexChanged, AddressOf Me.cbo_ExtraSymNumber_SelectedIndexChanged
             AddHandler Me.GetCheckedList4().SelectedIndexChanged, AddressOf Me.OnTextLabelSelected
             AddHandler Me.GetCheckedList2().SelectedIndexChanged, AddressOf Me.OnLineSelected
-            AddHandler Me.CheckedListBox2().SelectedIndexChanged, AddressOf Me.OnCheckedListBox2Selected
+            AddHandler Me.CheckedListBox2().SelectedIndexChanged, AddressOf Me.cbo_DispGrpVLabZone_SelectedIndexChanged
             AddHandler Me.GetCheckedListBox1().SelectedIndexChanged, AddressOf Me.LoadLegendGroup
             AddHandler Me.GetCheckedList1().SelectedIndexChanged, AddressOf Me.OnLegendGroupSelected
-            AddHandler Me.CheckedListBox1().SelectedIndexChanged, AddressOf Me.OnCheckedListBox1Selected
+            AddHandler Me.CheckedListBox1().SelectedIndexChanged, AddressOf Me.cbo_DispGrpSymZone_SelectedIndexChanged
             ' All seven checked lists share OnLegendItemChecked. ItemCheck is raised before the
             ' check state changes, so the handler must read the new state from the event
             ' arguments, not from the list.
