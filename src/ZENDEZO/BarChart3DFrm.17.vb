@@ -278,6 +278,23 @@ Namespace ZENDEZO
 
         End Sub
 
+        ''' <summary>
+        ''' The floating 3-D display's three preset buttons, in its order (top to bottom), reach the
+        ''' form's three presets in theirs: defaults, the alternate set, and the layout values.
+        ''' True redraws the chart afterwards.
+        ''' </summary>
+        Friend Sub ExportChart(ByVal TF As Boolean)
+            ApplyDefaultSettings(TF)
+        End Sub
+
+        Friend Sub CloseBarChart(ByVal TF As Boolean)
+            ApplyAlternateSettings(TF)
+        End Sub
+
+        Friend Sub ResetBarChart(ByVal TF As Boolean)
+            LoadLayoutValues(TF)
+        End Sub
+
     End Class
 
 End Namespace
