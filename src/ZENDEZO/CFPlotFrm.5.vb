@@ -122,7 +122,7 @@ Partial Public NotInheritable Class CFPlotFrm
 		' PlotHeight is held across Finance.Close() and written back afterwards, so the size saved
 		' below is the height from before Close ran.
 		Dim HoldTaskProperty As Integer = GlobalSettings.PlotHeight
-		Finance.Close()
+		My.Forms.MetaDisplayFrm.Close()
 		GlobalSettings.PlotHeight = HoldTaskProperty
 		ImageFactory.SaveSplitterDistance(Me, CStr(SplitLayout.SplitterDistance))
 		ImageFactory.SaveFormSize(ImageFactory.GridArea.Default2, StringTable.ReadString(47435), StringTable.ReadString(47450), CStr(GlobalSettings.PlotHeight), True)
