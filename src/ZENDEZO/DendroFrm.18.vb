@@ -19,7 +19,7 @@ Partial Public NotInheritable Class DendroFrm
                                     If ctl.Bottom <= _orangeButton.Top And ctl.Bottom >= (_orangeButton.Top - HeadingLabelLine.Height) Then
                                         ' A single synthetic left click selects the button through
                                         ' the same path a mouse click takes.
-                                        SelectOrangeButton(ctl, New MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
+                                        TabButtonMouseDown(ctl, New MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
                                         ctl.Focus()
                                         Exit For
                                     End If
@@ -31,7 +31,7 @@ Partial Public NotInheritable Class DendroFrm
                             If ctl IsNot _orangeButton And ctl.Visible Then
                                 If TypeOf ctl Is RENLEVO1.ButtonOrange Then
                                     If ctl.Top >= _orangeButton.Bottom And ctl.Top <= (_orangeButton.Bottom + HeadingLabelLine.Height) Then
-                                        SelectOrangeButton(ctl, New MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
+                                        TabButtonMouseDown(ctl, New MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
                                         ctl.Focus()
                                         Exit For
                                     End If

@@ -225,7 +225,6 @@ Partial Class DendroFrm
     Friend WithEvents ButtonSlot12 As RenlevoControls.ButtonNC
     Friend WithEvents ButtonSlot15 As RenlevoControls.ButtonNC
     Friend WithEvents ButtonSlot14 As RenlevoControls.ButtonNC
-    Friend WithEvents PopulateExtraLabelList As RenlevoControls.LabelNC
     Friend WithEvents PlotAreaFrameCheck As RenlevoControls.CheckBoxNC
     Friend WithEvents PlotAreaFramePanel As RenlevoControls.PanelNC
     Friend WithEvents PlotAreaFillCheck As RenlevoControls.CheckBoxNC
@@ -370,7 +369,6 @@ Partial Class DendroFrm
     Friend WithEvents MainSplitContainer As System.Windows.Forms.SplitContainer
     Friend WithEvents PGBackgroundWorker As System.ComponentModel.BackgroundWorker
     Friend WithEvents RENLEVOPictMain As System.Windows.Forms.PictureBox
-    Friend WithEvents SelectOrangeButton As RenlevoControls.ButtonOrange
     Friend WithEvents btnMax As RenlevoControls.ButtonNC
     Friend WithEvents GoodPanel As RenlevoControls.PanelNC
     Friend WithEvents buttonPanel As RenlevoControls.PanelNC
@@ -1797,7 +1795,6 @@ Partial Class DendroFrm
         Me.ButtonSlot12 = New RenlevoControls.ButtonNC()
         Me.ButtonSlot15 = New RenlevoControls.ButtonNC()
         Me.ButtonSlot14 = New RenlevoControls.ButtonNC()
-        Me.PopulateExtraLabelList = New RenlevoControls.LabelNC()
         Me.PlotAreaFrameCheck = New RenlevoControls.CheckBoxNC()
         Me.PlotAreaFramePanel = New RenlevoControls.PanelNC()
         Me.PlotAreaFillCheck = New RenlevoControls.CheckBoxNC()
@@ -1942,7 +1939,6 @@ Partial Class DendroFrm
         Me.MainSplitContainer = New System.Windows.Forms.SplitContainer()
         Me.PGBackgroundWorker = New System.ComponentModel.BackgroundWorker()
         Me.RENLEVOPictMain = New System.Windows.Forms.PictureBox()
-        Me.SelectOrangeButton = New RenlevoControls.ButtonOrange()
         Me.btnMax = New RenlevoControls.ButtonNC()
         Me.GoodPanel = New RenlevoControls.PanelNC()
         Me.buttonPanel = New RenlevoControls.PanelNC()
@@ -3176,7 +3172,6 @@ Partial Class DendroFrm
         Me.ButtonSlot12.Name = "ButtonSlot12"
         Me.ButtonSlot15.Name = "ButtonSlot15"
         Me.ButtonSlot14.Name = "ButtonSlot14"
-        Me.PopulateExtraLabelList.Name = "PopulateExtraLabelList"
         Me.PlotAreaFrameCheck.Name = "PlotAreaFrameCheck"
         Me.PlotAreaFramePanel.Name = "PlotAreaFramePanel"
         Me.PlotAreaFillCheck.Name = "PlotAreaFillCheck"
@@ -3321,7 +3316,6 @@ Partial Class DendroFrm
         Me.MainSplitContainer.Name = "MainSplitContainer"
         Me.MainSplitContainer.Size = New System.Drawing.Size(1200, 900)
         Me.RENLEVOPictMain.Name = "RENLEVOPictMain"
-        Me.SelectOrangeButton.Name = "SelectOrangeButton"
         Me.btnMax.Name = "btnMax"
         Me.GoodPanel.Name = "GoodPanel"
         Me.buttonPanel.Name = "buttonPanel"
@@ -4598,7 +4592,6 @@ Partial Class DendroFrm
         Me.Controls.Add(Me.ButtonSlot12)
         Me.Controls.Add(Me.ButtonSlot15)
         Me.Controls.Add(Me.ButtonSlot14)
-        Me.Controls.Add(Me.PopulateExtraLabelList)
         Me.Controls.Add(Me.PlotAreaFrameCheck)
         Me.Controls.Add(Me.PlotAreaFramePanel)
         Me.Controls.Add(Me.PlotAreaFillCheck)
@@ -4742,7 +4735,6 @@ Partial Class DendroFrm
         Me.Controls.Add(Me.PreviewPanel)
         Me.Controls.Add(Me.MainSplitContainer)
         Me.Controls.Add(Me.RENLEVOPictMain)
-        Me.Controls.Add(Me.SelectOrangeButton)
         Me.Controls.Add(Me.btnMax)
         Me.Controls.Add(Me.GoodPanel)
         Me.Controls.Add(Me.buttonPanel)
