@@ -159,7 +159,7 @@ Partial Class ContourPlotFrm
                 OperationCode = 34
                 cbutton2 = Button02()
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.Label2, StringTable.ReadString(48910), FormType)
-                Call Button02(DirectCast(cbutton2, ButtonNC))
+                Button02 = DirectCast(cbutton2, ButtonNC)
             Case Button12.Name
                 OperationCode = 10
                 cbutton2 = Button12
@@ -277,7 +277,7 @@ Partial Class ContourPlotFrm
                 x = ContourPlot.Legend.GroupOrder(CheckedList03().SelectedIndex + 1)
                 cbutton2 = Button04()
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.GLab(x).Title, StringTable.ReadString(50322), FormType)
-                Call Button04(DirectCast(cbutton2, ButtonNC))
+                Button04 = DirectCast(cbutton2, ButtonNC)
             Case Button03().Name
                 OperationCode = 36
                 y = ContourPlot.Legend.GroupOrder(CheckedList03().SelectedIndex + 1)
@@ -287,7 +287,7 @@ Partial Class ContourPlotFrm
                 vIdx = _vLabOrder(CheckedList02().SelectedIndex + 1)
                 cbutton2 = Button06()
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.VLab(vIdx).Title, StringTable.ReadString(50526), FormType)
-                Call Button06(DirectCast(cbutton2, ButtonNC))
+                Button06 = DirectCast(cbutton2, ButtonNC)
             Case Button05().Name
                 OperationCode = 40
                 vIdx2 = _vLabOrder(CheckedList02().SelectedIndex + 1)
@@ -297,7 +297,7 @@ Partial Class ContourPlotFrm
                 sIdx = _sLabOrder(CheckedList01().SelectedIndex + 1)
                 cbutton2 = Button06()
                 Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.SLab(sIdx).Title, StringTable.ReadString(50526), FormType)
-                Call Button06(DirectCast(cbutton2, ButtonNC))
+                Button06 = DirectCast(cbutton2, ButtonNC)
             Case Button07().Name
                 OperationCode = 42
                 sIdx2 = _sLabOrder(CheckedList01().SelectedIndex + 1)
@@ -581,7 +581,7 @@ Partial Class ContourPlotFrm
                         _boolSetting6 = True
                         cklist = CheckedList03()
                         Call ChartHelpers.MoveCheckedItem(cklist, CheckedList03().SelectedIndex, 1)
-                        Call CheckedList03(cklist)
+                        CheckedList03 = cklist
                         _boolSetting6 = False
                 End Select
             Case ButtonB.Name
@@ -596,7 +596,7 @@ Partial Class ContourPlotFrm
                         _boolSetting6 = True
                         cklist = CheckedList03()
                         Call ChartHelpers.MoveCheckedItem(cklist, CheckedList03().SelectedIndex, 0)
-                        Call CheckedList03(cklist)
+                        CheckedList03 = cklist
                         _boolSetting6 = False
                 End Select
             Case ButtonE.Name
