@@ -43,7 +43,7 @@ Namespace Reporting
                 End If
 
                 CurrentResidual = Options.ArrayData.RowUsed(RowCursor)
-                RegressionReport4.ComputePrediction(CurrentResidual, ResultA, Options)
+                RegressionCalculations.ComputeObservationStats(CurrentResidual, ResultA, Options)
                 ' ReDim clears every slot on each row. In the residual layout, columns 5 and 6
                 ' stay empty when their conditions below fail. Slots 0 and 7 are never filled.
                 ReDim _rowValues(7)

@@ -137,7 +137,7 @@ Namespace Reporting
                 ' Only rows with RowUsed above zero are plotted, so count can end below NumRows.
                 row = Options.ArrayData.RowUsed(x)
                 If row > 0 Then
-                    RegressionReport4.ComputePrediction(row, ResultA, Options)
+                    RegressionCalculations.ComputeObservationStats(row, ResultA, Options)
                     Select Case plotKind
                         Case 4
                             count += 1

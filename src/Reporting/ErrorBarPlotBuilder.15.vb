@@ -131,7 +131,7 @@ Namespace Reporting
                 ' Rows with RowUsed <= 0 are excluded. Otherwise IC is the source row, and it
                 ' becomes the point's text label.
                 If IC <= 0 Then Continue For
-                RegressionReport4.ComputePrediction(IC, ResultA, Options)
+                RegressionCalculations.ComputeObservationStats(IC, ResultA, Options)
                 Select Case ShapeLen
                     Case 1
                         If ResultA.EndValue = -1.7E+308 Then Continue For

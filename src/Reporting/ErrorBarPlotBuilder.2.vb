@@ -39,7 +39,7 @@ Partial Friend NotInheritable Class ErrorBarPlotBuilder
         For RowCursor = 1 To Options.Nobs
             ' The row number passed on is the one RowUsed maps this position to.
             CurrentResidual = Options.ArrayData.RowUsed(RowCursor)
-            RegressionReport4.ComputePrediction(CurrentResidual, ResultA, Options)
+            RegressionCalculations.ComputeObservationStats(CurrentResidual, ResultA, Options)
             ' Every 200 rows the run checks for cancel and notes progress.
             If RowCursor Mod 200 = 0 Then
                 ChartHelpers.PollForCancel()

@@ -187,7 +187,7 @@ Partial Friend NotInheritable Class PanelReportWriter
             ' and the X value for type 2.
             If sKey > 0 Then
 
-               RegressionReport4.ComputePrediction(sKey, PrimarySeries, _model)
+               RegressionCalculations.ComputeObservationStats(sKey, PrimarySeries, _model)
 
 
                Select Case PlotType

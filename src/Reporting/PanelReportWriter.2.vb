@@ -62,7 +62,7 @@ Namespace Reporting
             For Mode = 1 To _model.Nobs
 
                 Count = _model.A.RowUsed(Mode)
-                Call RegressionReport4.ComputePrediction(Count, PrimarySeries, _model)
+                Call RegressionCalculations.ComputeObservationStats(Count, PrimarySeries, _model)
                 ' Every 200 rows the loop polls for cancellation and logs progress.
                 If (Mode Mod 200 = 0) Then
                     Call ChartHelpers.PollForCancel()

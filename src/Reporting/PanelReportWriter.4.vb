@@ -53,7 +53,7 @@ Partial Friend NotInheritable Class PanelReportWriter
                 End With
             End If
             Count = _model.A.RowUsed(Mode)
-            RegressionReport4.ComputePrediction(Count, PrimarySeries, _model)
+            RegressionCalculations.ComputeObservationStats(Count, PrimarySeries, _model)
             ' A fresh array for each row keeps values from the previous row from carrying over.
             ' Slots 5 and 6 in Priority 3 are filled only conditionally and stay empty otherwise.
             ' Slot 0 is never used, and slot 7 is used only by Priority 4.

@@ -1209,8 +1209,8 @@ Namespace Reporting
 
 
             'Initialize the conditions for the best model.
-            Call RegressionReport4.AccumulateSums(MR, MF)
-            Call RegressionReport4.ComputeCorrelations(MR, MF)
+            Call RegressionCalculations.AccumulateSums(MR, MF)
+            Call RegressionCalculations.ComputeCorrelations(MR, MF)
             Call RegressionReport4.BuildTermList(MR, MF)
 
             Dim temp As LogLinearModels.MRSubMDLType, subM As LogLinearModels.MRSubMDLType

@@ -142,7 +142,7 @@ Partial Friend NotInheritable Class RegressionReport
             ' was left out of the fit, and it is skipped without a point.
             vi = _results.A.RowUsed(k)
             If vi > 0 Then
-                RegressionReport4.ComputePrediction(vi, _currentRow, _results)
+                RegressionCalculations.ComputeObservationStats(vi, _currentRow, _results)
                 Select Case plotType '
                 Case 1
                     If (_previousY <> -1.7E+308) And (_currentRow.Curve.DfBeta <> -1.7E+308) Then

@@ -75,7 +75,7 @@ Partial Friend NotInheritable Class RegressionReport
         _results.AAPErrorN = 0
         For _cellCount = 1 To _results.Nobs
             _convergenceSteps = _results.A.RowUsed(_cellCount)
-            RegressionReport4.ComputePrediction(_convergenceSteps, _currentRow, _results)
+            RegressionCalculations.ComputeObservationStats(_convergenceSteps, _currentRow, _results)
 
             If _cellCount Mod 200 = 0 Then ' Only change Notes every 200 rows computed so as not to slow down the process
                 ChartHelpers.PollForCancel()

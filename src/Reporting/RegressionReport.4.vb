@@ -59,7 +59,7 @@ Namespace Reporting
                 End If
                 ' The row number from RowUsed can be negative; it is printed through Math.Abs.
                 _convergenceSteps = _results.A.RowUsed(_cellCount)
-                RegressionReport4.ComputePrediction(_convergenceSteps, _currentRow, _results)
+                RegressionCalculations.ComputeObservationStats(_convergenceSteps, _currentRow, _results)
 
                 ' A fresh array per row keeps earlier values from carrying over, since kind 3
                 ' fills slots 5 and 6 only under conditions and leaves them empty otherwise.

@@ -143,7 +143,7 @@ Namespace Reporting
                 If Row > 0 Then
                     ' Fills _currentObservation for this row. Every case below reads it, so this
                     ' call must come first.
-                    RegressionReport4.ComputePrediction(Row, _currentObservation, _model)
+                    RegressionCalculations.ComputeObservationStats(Row, _currentObservation, _model)
                     Select Case PlotKind
                         Case 1
                             ' A point needs both the previous and the current residual to be

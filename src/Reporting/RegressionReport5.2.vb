@@ -75,7 +75,7 @@ Partial Friend NotInheritable Class RegressionReport5
 		For _columnIndex = 1 To _model.Nobs
 			_printCopies = _model.ArrayData.RowUsed(_columnIndex)
 
-			RegressionReport4.ComputePrediction(_printCopies, _currentObservation, _model)
+			RegressionCalculations.ComputeObservationStats(_printCopies, _currentObservation, _model)
 
 			If _columnIndex Mod 200 = 0 Then
 				ChartHelpers.PollForCancel()

@@ -76,7 +76,7 @@ Namespace Reporting
         End If
 
         _printCopies = _model.A.RowUsed(_columnIndex)
-        RegressionReport4.ComputePrediction(_printCopies, _currentObservation, _model)
+        RegressionCalculations.ComputeObservationStats(_printCopies, _currentObservation, _model)
         ' A fresh eight-slot array is made for each row. Slot 0 is never used, and slots not
         ' filled in stay Nothing.
         _rowValues = New Object(7) {}

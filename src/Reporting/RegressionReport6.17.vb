@@ -131,7 +131,7 @@ Partial Friend NotInheritable Class RegressionReport6
             ' Rows with a RowUsed entry of 0 are skipped; the point label shows the positive
             ' entry.
             If Col > 0 Then
-                RegressionReport4.ComputePrediction(Col, _observation, _model)
+                RegressionCalculations.ComputeObservationStats(Col, _observation, _model)
                 Select Case ScatType
                     Case 1
                         ' Each point pairs this residual with the previous one, and a missing

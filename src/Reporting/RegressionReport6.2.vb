@@ -61,7 +61,7 @@ Partial Friend NotInheritable Class RegressionReport6
 		_model.AAPErrorN = 0.0#
 		For _decimalPlaces = 1 To _model.Nobs
 			_dashStyle = _model.A.RowUsed(_decimalPlaces)
-			RegressionReport4.ComputePrediction(_dashStyle, _observation, _model)
+			RegressionCalculations.ComputeObservationStats(_dashStyle, _observation, _model)
 			' Every 200 rows, check for cancellation and report progress.
 			If _decimalPlaces Mod 200 = 0 Then
 				ChartHelpers.PollForCancel()

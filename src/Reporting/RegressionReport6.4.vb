@@ -58,7 +58,7 @@ Partial Friend NotInheritable Class RegressionReport6
             End If
             _dashStyle = _model.A.RowUsed(_decimalPlaces)
             ' This must run before the row filters below, because they read _observation.
-            RegressionReport4.ComputePrediction(_dashStyle, _observation, _model)
+            RegressionCalculations.ComputeObservationStats(_dashStyle, _observation, _model)
             ' A new array is made for every row, so slots a table does not fill stay Nothing
             ' instead of keeping the previous row's values. Index 0 is never used.
             _rowValues2 = New Object(7) {}

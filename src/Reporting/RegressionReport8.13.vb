@@ -144,7 +144,7 @@ Namespace Reporting
                 ' LoadObservations, so this test skips them.
                 rowNo = model.ArrayData.RowUsed(obsIndex)
                 If rowNo > 0 Then
-                    RegressionReport4.ComputePrediction(rowNo, observation, model)
+                    RegressionCalculations.ComputeObservationStats(rowNo, observation, model)
                     Select Case plotType
                         Case 1
                             If lastResid <> -1.7E+308 And observation.Curve.YResid <> -1.7E+308 Then

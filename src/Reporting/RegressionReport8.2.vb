@@ -98,9 +98,9 @@ Partial Friend NotInheritable Class RegressionReport8
                 Call RegressionEngine.InitializeDimensions(TheMdl, RegSaveForm)
                 If Len(TheMdl.FormError) > 0 Then GoTo ErrorExit
                 Call RegressionReport4.InitializeSums(TheMdl, RegSaveForm)
-                Call RegressionReport4.AccumulateSums(TheMdl, RegSaveForm)
+                Call RegressionCalculations.AccumulateSums(TheMdl, RegSaveForm)
                 If Len(TheMdl.FormError) > 0 Then GoTo ErrorExit
-                Call RegressionReport4.ComputeCorrelations(TheMdl, RegSaveForm)
+                Call RegressionCalculations.ComputeCorrelations(TheMdl, RegSaveForm)
                 If Len(TheMdl.FormError) > 0 Then GoTo ErrorExit
 
                 ' No FormError check follows this call. Its outcome is read only through ErrorSpec
@@ -145,7 +145,7 @@ Partial Friend NotInheritable Class RegressionReport8
                     ' shows the generic message.
                     If Len(HoldNoInt.FormError) > 0 Then GoTo ErrorExit
 
-                    Call RegressionReport4.ComputeCorrelations(HoldNoInt, RegSaveForm)
+                    Call RegressionCalculations.ComputeCorrelations(HoldNoInt, RegSaveForm)
                     If Len(HoldNoInt.FormError) > 0 Then GoTo ErrorExit
                     Call RegressionReport4.CheckModelRank(HoldNoInt, RegSaveForm)
 

@@ -104,7 +104,7 @@ Partial Friend NotInheritable Class RegressionReport8
 
 			ms1 = MyModel.ArrayData.RowUsed(ms4)
 
-			Call RegressionReport4.ComputePrediction(ms1, S, MyModel)
+			Call RegressionCalculations.ComputeObservationStats(ms1, S, MyModel)
 
 			' Every 200 rows, cancellation is polled and the row number is posted as progress.
 			If ms4 Mod 200 = 0 Then

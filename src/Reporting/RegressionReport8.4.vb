@@ -78,9 +78,9 @@ Partial Friend NotInheritable Class RegressionReport8
          Dim I1 As Integer = cRow
          ' Predictions for all three models are computed for every row before the type is checked.
          ' The filters in types 6 and 8 read the StartValue these calls fill in.
-         RegressionReport4.ComputePrediction(I1, Row1, Model1)
-         RegressionReport4.ComputePrediction(I1, Row2, Model2)
-         RegressionReport4.ComputePrediction(I1, Row3, Model3)
+         RegressionCalculations.ComputeObservationStats(I1, Row1, Model1)
+         RegressionCalculations.ComputeObservationStats(I1, Row2, Model2)
+         RegressionCalculations.ComputeObservationStats(I1, Row3, Model3)
          ' Index 0 is left empty; indices 1 to 7 fill the seven columns.
          Dim Txt() As Object = New Object(7) {}
          Select Case ReportType

@@ -254,7 +254,7 @@ Namespace Reporting
                     StyleMapper.AppendLine(.RichTextBox_Notes, _messageTable(143))
                 End With
 
-                RegressionReport4.LoadData(_modelResults, _panelForm)
+                ModelBuilder2.ProcessObservations(_modelResults, _panelForm)
 
                 If Len(_modelResults.FormError) > 0 Then GoTo FormErrorExit
 
@@ -295,7 +295,7 @@ Namespace Reporting
                         RegressionEngine.BuildActiveIndex(_modelResults, _modelSubResults)
                         RegressionReport4.SolveCoefficients(_modelResults)
 
-                        RegressionReport4.ComputeFitStatistics(_modelResults, _panelForm, 1)
+                        ModelBuilder2.ComputeStatistics(_modelResults, _panelForm)
                         ' Cochrane-Orcutt fits the model on rho-differenced data, so the intercept
                         ' and its standard error come out scaled by (1 - rho). Dividing restores
                         ' the original scale; for example, with rho 0.6 a fitted intercept of 2.0

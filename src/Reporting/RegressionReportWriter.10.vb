@@ -16,7 +16,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
         With _panel
             StyleMapper.AppendLine(.RichTextBox_Notes, StringTable.ReadString(1270145))
             AutoReportModule.WriteSectionList(154, 129, _lineCount, _sections)
-            Call RegressionReport4.WriteReport(13, 0, _headerState, _rulers, _labels, _modelResult)
+            Call ModelBuilder2.ResetRulers(13, 0, _headerState, _rulers, _labels, _modelResult)
             For _termNumber = 1 To 8
                 ' Each row prints three lags side by side: n, n+8 and n+16. Eight rows cover lags
                 ' 1 to 24, so row 1 shows lags 1, 9 and 17.
@@ -81,7 +81,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
                 ReDim _rowValues2(6)
                 ' The header is written only before the first row, since the counter is zero only
                 ' then.
-                If _headerWritten = 0 Then Call RegressionReport4.WriteReport(10, 0, _headerState, _rulers, _labels, _modelResult)
+                If _headerWritten = 0 Then Call ModelBuilder2.ResetRulers(10, 0, _headerState, _rulers, _labels, _modelResult)
                 _rowValues2(1) = _modelResult.Mdl.XLab(_termNumber)
                 _rowValues2(2) = _modelResult.N
                 _rowValues2(3) = ListSamples.FormatNumberValue(_modelResult.Mat.Mean(_termNumber), _modelResult.FmtMean)

@@ -75,7 +75,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
         ' index, not the row position.
         For _alphaIndex = _modelResult.Mdl.NoInt To _modelResult.NAX
             _termNumber = _modelResult.Indices(_alphaIndex)
-            If _headerWritten = 0 Then RegressionReport4.WriteReport(5, 0, _headerState, _rulers, _labels, _modelResult)
+            If _headerWritten = 0 Then ModelBuilder2.ResetRulers(5, 0, _headerState, _rulers, _labels, _modelResult)
             _headerWritten = _headerWritten + 1
             _betaSignificance = ""
             ' A t value of -1.7E+308 marks a missing statistic. The probability is then set to the
@@ -139,7 +139,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
         ' written.
         For _termNumber = 0 To _modelResult.Rob.iter - 1    ' iteration number
             If _headerWritten = 0 Then
-                RegressionReport4.WriteReport(21, 0, _headerState, _rulers, _labels, _modelResult)
+                ModelBuilder2.ResetRulers(21, 0, _headerState, _rulers, _labels, _modelResult)
             End If
             _headerWritten = _headerWritten + 1
             ReDim _rowValues2(6)

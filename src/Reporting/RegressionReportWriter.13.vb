@@ -20,7 +20,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
          ' still applied.
          For _termNumber = 0 To .Rob.iter - 1
             If _headerWritten = 0 Then
-               Call RegressionReport4.WriteReport(20, 0, _headerState, _rulers, _labels, _modelResult)
+               Call ModelBuilder2.ResetRulers(20, 0, _headerState, _rulers, _labels, _modelResult)
             End If
             _headerWritten += 1
 
@@ -65,7 +65,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
             _termNumber = .Indices(_alphaIndex)
 
             If _headerWritten = 0 Then
-               Call RegressionReport4.WriteReport(6, 0, _headerState, _rulers, _labels, _modelResult)
+               Call ModelBuilder2.ResetRulers(6, 0, _headerState, _rulers, _labels, _modelResult)
             End If
             _headerWritten += 1
 
@@ -114,7 +114,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
             _termNumber = .Indices(_alphaIndex)
 
             If _headerWritten = 0 Then
-               Call RegressionReport4.WriteReport(7, 0, _headerState, _rulers, _labels, _modelResult)
+               Call ModelBuilder2.ResetRulers(7, 0, _headerState, _rulers, _labels, _modelResult)
             End If
             _headerWritten += 1
 

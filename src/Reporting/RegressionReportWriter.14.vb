@@ -118,7 +118,7 @@ Friend NotInheritable Partial Class RegressionReportWriter
                 Me._alphaCount = Me._modelResult.BT.NAlphas
             End If
             AutoReportModule.WriteSectionList(213, 213, _lineCount, _sections)
-            RegressionReport4.WriteReport(22, 0, Me._headerState, _rulers, _labels, Me._modelResult)
+            ModelBuilder2.ResetRulers(22, 0, Me._headerState, _rulers, _labels, Me._modelResult)
             ' When the bootstrap reports trouble, only a message is written. The layout is still
             ' applied before leaving, so none of the limit rows, notes or plots are produced.
             If Me._modelResult.BT.Trouble <> 0 Then

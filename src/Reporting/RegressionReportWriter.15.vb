@@ -20,7 +20,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
             If (_headerWritten = 0) Then
                 i = 8
                 j = 0
-                RegressionReport4.WriteReport(i, j, _headerState, _rulers, _labels, _modelResult)
+                ModelBuilder2.ResetRulers(i, j, _headerState, _rulers, _labels, _modelResult)
             End If
 
             _headerWritten = _headerWritten + 1
@@ -171,7 +171,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
             R = _modelResult.ArrayData.RowUsed(RowCntr)
 
             If (R > 0) Then
-                RegressionReport4.ComputePrediction(R, _currentRow, _modelResult)
+                RegressionCalculations.ComputeObservationStats(R, _currentRow, _modelResult)
 
                 Select Case pt
                     Case 1

@@ -24,7 +24,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
                     If _headerWritten = 0 Then
                         columnWidth2 = 16
                         columnWidth1 = 0
-                        RegressionReport4.WriteReport(columnWidth2, columnWidth1, _headerState, _rulers, _labels, _modelResult)
+                        ModelBuilder2.ResetRulers(columnWidth2, columnWidth1, _headerState, _rulers, _labels, _modelResult)
                     End If
                     ' ReDim clears every slot on each pass, so a one-column variable leaves slot 3
                     ' empty instead of keeping the previous row's last column. Slot 0 is never

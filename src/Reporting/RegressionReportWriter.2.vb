@@ -269,7 +269,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
 
                 StyleMapper.AppendLine(_panel.RichTextBox_Notes, _labels(143))
 
-                RegressionReport4.LoadData(_modelResult, _panel)
+                ModelBuilder2.ProcessObservations(_modelResult, _panel)
                 If Len(.FormError) > 0 OrElse Len(.Mdl.FormError) > 0 Then GoTo L2
 
                 ModelFormulaBuilder.BuildAxisLabels(.Mdl.NoInt, .YPos, .NumNXVars, .Mdl)
@@ -288,9 +288,9 @@ Partial Friend NotInheritable Class RegressionReportWriter
                     Else
                         RegressionReport4.RunRobustRegression(_modelResult, _panel)
                     End If
-                    RegressionReport4.AccumulateSums(_modelResult, _panel)
+                    RegressionCalculations.AccumulateSums(_modelResult, _panel)
                     If Len(.FormError) > 0 Then GoTo L2
-                    RegressionReport4.ComputeCorrelations(_modelResult, _panel)
+                    RegressionCalculations.ComputeCorrelations(_modelResult, _panel)
                     If Len(.FormError) > 0 Then GoTo L2
                     RegressionReport4.ValidateModelSpec(_modelResult, _panel)
                     If .ErrorSpec = 0 Then
@@ -304,7 +304,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
                             RegressionEngine.BuildActiveIndex(_modelResult, _mrSubModel)
 
                             RegressionReport4.SolveCoefficients(_modelResult)
-                            RegressionReport4.ComputeFitStatistics(_modelResult, _panel, 0)
+                            ModelBuilder2.ComputeStatistics(_modelResult, _panel)
                         End If
                     End If
                 Else
@@ -318,7 +318,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
                             RegressionEngine.TestTermRemovals(_modelResult, _mrSubModel, _panel)
                             RegressionEngine.CopyActiveIndex(_modelResult, _mrSubModel)
                             RegressionReport4.SolveCoefficients(_modelResult)
-                            RegressionReport4.ComputeFitStatistics(_modelResult, _panel, 0)
+                            ModelBuilder2.ComputeStatistics(_modelResult, _panel)
                         End If
                     End If
                 End If

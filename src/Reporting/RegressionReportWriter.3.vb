@@ -72,7 +72,7 @@ Namespace Reporting
             _modelResult.AAPErrorN = 0.0#
             For _rowIndex = 1 To _modelResult.Nobs
                 _bootstrapCount = _modelResult.A.RowUsed(_rowIndex)
-                RegressionReport4.ComputePrediction(_bootstrapCount, _currentRow, _modelResult)
+                RegressionCalculations.ComputeObservationStats(_bootstrapCount, _currentRow, _modelResult)
 
                 ' Every 200 rows, check for cancellation and report progress.
                 If _rowIndex Mod 200 = 0 Then

@@ -51,7 +51,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
             ' RowUsed maps the loop index to the row number, which is shown through Math.Abs
             ' because it can be negative.
             _bootstrapCount = _modelResult.A.RowUsed(_rowIndex)
-            RegressionReport4.ComputePrediction(_bootstrapCount, _currentRow, _modelResult)
+            RegressionCalculations.ComputeObservationStats(_bootstrapCount, _currentRow, _modelResult)
             ' A fresh array for each row keeps cells skipped below (5 and 6) empty instead of
             ' repeating the previous row's values. Index 0 is never used.
             _rowValues2 = New Object(7) {}
@@ -60,7 +60,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
                     ' Rows are listed when all rows are requested or when the actual value equals
                     ' the -1.7E+308 marker.
                     If _modelResult.AllRows = 1 Or _currentRow.Actual = -1.7E+308 Then
-                        If _headerWritten = 0 Then RegressionReport4.WriteReport(1, _columnIndex, _headerState, _rulers, _labels, _modelResult)
+                        If _headerWritten = 0 Then ModelBuilder2.ResetRulers(1, _columnIndex, _headerState, _rulers, _labels, _modelResult)
                         _headerWritten = _headerWritten + 1
                         _rowValues2(1) = Math.Abs(_bootstrapCount)
                         _rowValues2(2) = ListSamples.FormatNumberValue(_currentRow.Actual, _modelResult.FmtY)
@@ -72,7 +72,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
                     End If
                 Case 2
                     If _modelResult.AllRows = 1 Or _currentRow.Actual = -1.7E+308 Then
-                        If _headerWritten = 0 Then RegressionReport4.WriteReport(1, _columnIndex, _headerState, _rulers, _labels, _modelResult)
+                        If _headerWritten = 0 Then ModelBuilder2.ResetRulers(1, _columnIndex, _headerState, _rulers, _labels, _modelResult)
                         _headerWritten = _headerWritten + 1
                         _rowValues2(1) = Math.Abs(_bootstrapCount)
                         _rowValues2(2) = ListSamples.FormatNumberValue(_currentRow.Actual, _modelResult.FmtY)
@@ -84,7 +84,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
                     End If
                 Case 3
                     If _modelResult.AllRows = 1 Or _currentRow.Actual = -1.7E+308 Then
-                        If _headerWritten = 0 Then RegressionReport4.WriteReport(1, _columnIndex, _headerState, _rulers, _labels, _modelResult)
+                        If _headerWritten = 0 Then ModelBuilder2.ResetRulers(1, _columnIndex, _headerState, _rulers, _labels, _modelResult)
                         _headerWritten = _headerWritten + 1
                         _rowValues2(1) = Math.Abs(_bootstrapCount)
                         _rowValues2(2) = ListSamples.FormatNumberValue(_currentRow.Actual, _modelResult.FmtY)
@@ -108,7 +108,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
                     ' Unless all rows are requested, only rows with |RStudent| > 2 are listed, and
                     ' the -1.7E+308 marker never counts as one.
                     If _modelResult.AllRows = 1 Or (Math.Abs(_currentRow.ObservationData.RStudent) > 2 And _currentRow.ObservationData.RStudent <> -1.7E+308) Then
-                        If _headerWritten = 0 Then RegressionReport4.WriteReport(1, _columnIndex, _headerState, _rulers, _labels, _modelResult)
+                        If _headerWritten = 0 Then ModelBuilder2.ResetRulers(1, _columnIndex, _headerState, _rulers, _labels, _modelResult)
                         _headerWritten = _headerWritten + 1
                         _rowValues2(1) = Math.Abs(_bootstrapCount)
                         _rowValues2(2) = ListSamples.FormatNumberValue(_currentRow.ObservationData.StandardizedResidual, _modelResult.FmtCorr)
@@ -125,7 +125,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
                     ' Rows are kept when their robust weight is at or below WCut; AllRows has no
                     ' effect on this table.
                     If _currentRow.Weight <= _modelResult.Rob.WCut Then
-                        If _headerWritten = 0 Then RegressionReport4.WriteReport(1, _columnIndex, _headerState, _rulers, _labels, _modelResult)
+                        If _headerWritten = 0 Then ModelBuilder2.ResetRulers(1, _columnIndex, _headerState, _rulers, _labels, _modelResult)
                         _headerWritten = _headerWritten + 1
                         _rowValues2(1) = Math.Abs(_bootstrapCount)
                         _rowValues2(2) = ListSamples.FormatNumberValue(_currentRow.Actual, _modelResult.FmtY)

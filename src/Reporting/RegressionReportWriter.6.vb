@@ -21,7 +21,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
             ' Redimensioned for every term so that no column keeps the previous term's value. Slot
             ' 0 is unused.
             ReDim _rowValues2(7)
-            If _headerWritten = 0 Then RegressionReport4.WriteReport(2, 0, _headerState, _rulers, _labels, _modelResult)
+            If _headerWritten = 0 Then ModelBuilder2.ResetRulers(2, 0, _headerState, _rulers, _labels, _modelResult)
             _headerWritten += 1
             _rowValues2(1) = _modelResult.Mdl.XLab(_termNumber)
             _plotHeight = _alphaIndex
@@ -98,7 +98,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
 
         For _alphaIndex = 1 To _modelResult.NAX
             _termNumber = _modelResult.Indices(_alphaIndex)
-            If _headerWritten = 0 Then RegressionReport4.WriteReport(3, 0, _headerState, _rulers, _labels, _modelResult)
+            If _headerWritten = 0 Then ModelBuilder2.ResetRulers(3, 0, _headerState, _rulers, _labels, _modelResult)
             _headerWritten += 1
             ReDim _rowValues2(6)
             _rowValues2(1) = _modelResult.Mdl.XLab(_termNumber)
@@ -130,7 +130,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
 
         For _alphaIndex = 1 To _modelResult.NAX
             _termNumber = _modelResult.Indices(_alphaIndex)
-            If _headerWritten = 0 Then RegressionReport4.WriteReport(4, 0, _headerState, _rulers, _labels, _modelResult)
+            If _headerWritten = 0 Then ModelBuilder2.ResetRulers(4, 0, _headerState, _rulers, _labels, _modelResult)
             _headerWritten += 1
             ReDim _rowValues2(6)
             _rowValues2(1) = _modelResult.Mdl.XLab(_termNumber)

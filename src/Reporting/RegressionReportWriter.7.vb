@@ -8,7 +8,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
 		End With
 
 		AutoReportModule.WriteSectionList(152, 2, _lineCount, _sections)
-		RegressionReport4.WriteReport(17, 0, _headerState, _rulers, _labels, _modelResult)
+		ModelBuilder2.ResetRulers(17, 0, _headerState, _rulers, _labels, _modelResult)
 		With _modelResult
 			If .Mdl.NoInt = 0 Then AutoReportModule.AppendValues(StringTable.ReadString(341265), 0, 1 - .Mdl.NoInt, _doubleFlag, "", 0, ListSamples.FormatNumberValue(.SSMean, .FmtMS), _doubleFlag, ListSamples.FormatNumberValue(.SSMean, .FmtMS), _doubleFlag, _headerState, "", 0)
 		End With
@@ -50,7 +50,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
 					End If
 				Next
 				If _seriesCount = 1 Then
-					If _headerWritten = 0 Then RegressionReport4.WriteReport(17, 0, _headerState, _rulers, _labels, _modelResult)
+					If _headerWritten = 0 Then ModelBuilder2.ResetRulers(17, 0, _headerState, _rulers, _labels, _modelResult)
 					' The term's sum of squares is model SS less R2 times SST, e.g. 50 - 0.4 * 100
 					' = 10; negative results show as zero.
 					_interceptValue = .SSModel - .Mdl.Terms(_termNumber).R2 * .SST

@@ -6,7 +6,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
         With _panel
             StyleMapper.AppendLine(.RichTextBox_Notes, StringTable.ReadString(1270897))
             AutoReportModule.WriteSectionList(152, 2, _lineCount, _sections)
-            RegressionReport4.WriteReport(11, 0, _headerState, _rulers, _labels, _modelResult)
+            ModelBuilder2.ResetRulers(11, 0, _headerState, _rulers, _labels, _modelResult)
 
             ReDim _rowValues2(8)
             ' The intercept row appears only when the model has one, so its df of 1 - NoInt is
@@ -51,7 +51,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
         With _panel
             StyleMapper.AppendLine(.RichTextBox_Notes, StringTable.ReadString(1270038))
             AutoReportModule.WriteSectionList(32, 32, _lineCount, _sections)
-            RegressionReport4.WriteReport(15, 0, _headerState, _rulers, _labels, _modelResult)
+            ModelBuilder2.ResetRulers(15, 0, _headerState, _rulers, _labels, _modelResult)
 
             ' Each PRESS value sits beside its ordinary residual counterpart: SSError, then
             ' SumAbsResid, then RSquare.

@@ -18,7 +18,7 @@ Namespace Reporting
 
 				codeB = 14
 				codeA = 0
-				RegressionReport4.WriteReport(codeB, codeA, _headerState, _rulers, _labels, _modelResult)
+				ModelBuilder2.ResetRulers(codeB, codeA, _headerState, _rulers, _labels, _modelResult)
 
 				' Formatted numbers are passed with _doubleFlag and plain counts or labels with 0,
 				' so new rows should follow the same pairing.
@@ -71,7 +71,7 @@ Namespace Reporting
 
 				codeB = 12
 				codeA = 0
-				RegressionReport4.WriteReport(codeB, codeA, _headerState, _rulers, _labels, _modelResult)
+				ModelBuilder2.ResetRulers(codeB, codeA, _headerState, _rulers, _labels, _modelResult)
 
 				' ClassifyBound is followed by a row that reads the shared fields _lowerBound,
 				' _tagObject and _precision, so each call must stay directly before its own
