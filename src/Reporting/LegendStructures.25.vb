@@ -41,18 +41,18 @@ Partial Module LegendStructures
             Ex.NumPointsPerGroup = 20
             Ex.XMin = 0
             Ex.XMax = 100
-            Ex.XIntsOnly = dcNo
+            Ex.XIntsOnly = _YesNo.No
             Ex.YMin = 0
             Ex.YMax = 100
-            Ex.YIntsOnly = dcNo
+            Ex.YIntsOnly = _YesNo.No
 
 
             ' The diagonal Line45 is shown for variants 18 and 23; its fill below is turned on
             ' only for 18.
             Select Case d
-                Case 18 : Line45.Active = dcYes
-                Case 23 : Line45.Active = dcYes
-                Case Else : Line45.Active = dcNo
+                Case 18 : Line45.Active = _YesNo.Yes
+                Case 23 : Line45.Active = _YesNo.Yes
+                Case Else : Line45.Active = _YesNo.No
             End Select
             Line45.Txt = ""
             Line45.Line.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 1, Color.Black)
@@ -62,8 +62,8 @@ Partial Module LegendStructures
             Dim lColor As Integer
             Dim FormatSource As Integer
             Select Case d
-                Case 18 : Line45FillActive = dcYes
-                Case Else : Line45FillActive = dcNo
+                Case 18 : Line45FillActive = _YesNo.Yes
+                Case Else : Line45FillActive = _YesNo.No
             End Select
             ' Line45's fill uses direction 3 and 80 percent transparency, on a blue fill.
             Line45FillDirection = 3
@@ -116,12 +116,12 @@ Partial Module LegendStructures
             PD.InteriorFill.Reset(Color.White)
             PD.BackgroundTransparency = 0
             PD.InteriorTransparency = 0
-            PD.ShowBackgroundFill = dcYes
-            PD.ShowBackgroundFrame = dcNo
-            PD.ShowInteriorFill = dcYes
+            PD.ShowBackgroundFill = _YesNo.Yes
+            PD.ShowBackgroundFrame = _YesNo.No
+            PD.ShowInteriorFill = _YesNo.Yes
 
             '-----------------------------------------------------------------------
-            Symbols.Reset(1, _ObjectNumType.Group, FormatSource, dcNo, Color.White, 100.0, 1, 140, 80)
+            Symbols.Reset(1, _ObjectNumType.Group, FormatSource, _YesNo.No, Color.White, 100.0, 1, 140, 80)
             '-----------------------------------------------------------------------
             If d = 22 Then
 
@@ -156,7 +156,7 @@ Partial Module LegendStructures
 
             End If
 
-            ExtraSymbols.Reset(1, _ObjectNumType.One, FormatSource, dcYes, Color.Red, 100.0, 1, 140, 80)
+            ExtraSymbols.Reset(1, _ObjectNumType.One, FormatSource, _YesNo.Yes, Color.Red, 100.0, 1, 140, 80)
             NumSyms = GlobalSettings.DefaultStartIndex
 
 
@@ -165,23 +165,23 @@ Partial Module LegendStructures
             ' is on.
             Select Case d
                 Case 19
-                    Symbols.ShowSymbols = dcNo
-                    DataLabel.Active = dcYes
+                    Symbols.ShowSymbols = _YesNo.No
+                    DataLabel.Active = _YesNo.Yes
                     DataLabelPosition = _DataLabelPosition.Default
                     DataLabel.InitPlainText8(1, "")
                 Case 38
-                    Symbols.ShowSymbols = dcNo
-                    DataLabel.Active = dcYes
+                    Symbols.ShowSymbols = _YesNo.No
+                    DataLabel.Active = _YesNo.Yes
                     DataLabelPosition = _DataLabelPosition.Default
                     DataLabel.InitPlainText8(1, "")
                 Case 37
-                    Symbols.ShowSymbols = dcYes
-                    DataLabel.Active = dcYes
+                    Symbols.ShowSymbols = _YesNo.Yes
+                    DataLabel.Active = _YesNo.Yes
                     DataLabelPosition = _DataLabelPosition.Right
                     DataLabel.InitPlainText8(1, "")
                 Case Else
-                    Symbols.ShowSymbols = dcYes
-                    DataLabel.Active = dcNo
+                    Symbols.ShowSymbols = _YesNo.Yes
+                    DataLabel.Active = _YesNo.No
                     DataLabelPosition = _DataLabelPosition.Right
                     DataLabel.InitPlainText8(0, "")
             End Select
@@ -191,8 +191,8 @@ Partial Module LegendStructures
             PD.Margin(0) = 12
             PD.Margin(1) = 30
             DataLabel.ApplyLayoutPreset(14)
-            DataLabelOverrideColor = dcNo
-            DataLabelOverrideSize = dcNo
+            DataLabelOverrideColor = _YesNo.No
+            DataLabelOverrideSize = _YesNo.No
 
 
             Labs.Title1(2).InitNormalText11(1, StringTable.ReadString(564964))
@@ -211,11 +211,11 @@ Partial Module LegendStructures
             ' others keep it on, but only when there are several groups.
             Select Case PlotSubType
                 Case _PlotSubType.OneGroupConnected, _PlotSubType.OneGroupTrendLine, _PlotSubType.ManyGroupsTrendLineNoLegend
-                    Legend.Active = dcNo
-                    Legend.ActiveOnlyIfMultiGroups = dcNo
+                    Legend.Active = _YesNo.No
+                    Legend.ActiveOnlyIfMultiGroups = _YesNo.No
                 Case Else
-                    Legend.Active = dcYes
-                    Legend.ActiveOnlyIfMultiGroups = dcYes
+                    Legend.Active = _YesNo.Yes
+                    Legend.ActiveOnlyIfMultiGroups = _YesNo.Yes
 
             End Select
             Legend.NumColumns = 0
@@ -228,7 +228,7 @@ Partial Module LegendStructures
             Next
             Legend.Fill.Reset(Color.White)
             Legend.Frame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 1, Color.Black)
-            Legend.FrameAddEnds.SetActive(dcNo)
+            Legend.FrameAddEnds.SetActive(_YesNo.No)
             Legend.Label.InitNormalText10(1, StringTable.ReadString(564978))
             Legend.Label.ApplyLayoutPreset(5)
             Legend.Label2.InitNormalText10(0, StringTable.ReadString(25166))
@@ -238,10 +238,10 @@ Partial Module LegendStructures
             Legend.ShiftV = 0
             Legend.Width = 200
             Legend.Height = 200
-            Legend.Inside = dcNo
-            Legend.ShowFill = dcNo
-            Legend.ShowFrame = dcNo
-            Legend.ShowGroups = dcYes
+            Legend.Inside = _YesNo.No
+            Legend.ShowFill = _YesNo.No
+            Legend.ShowFrame = _YesNo.No
+            Legend.ShowGroups = _YesNo.Yes
             Legend.MarginInsideBetweenColumns = 10
             Legend.MarginInsideBetweenSymText = 7
             Legend.MarginInside(3) = 10
@@ -291,10 +291,10 @@ Partial Module LegendStructures
                 ' Variant 22 hides the legend entry for group 2, the Plus symbol, and turns off
                 ' actual symbol sizes in the legend, since its symbols range from 60 to 120
                 ' percent.
-                Legend.GroupLabels(2).Show = dcNo
-                Legend.GLabUseActualSymSize = dcNo
+                Legend.GroupLabels(2).Show = _YesNo.No
+                Legend.GLabUseActualSymSize = _YesNo.No
             Else
-                Legend.GLabUseActualSymSize = dcYes
+                Legend.GLabUseActualSymSize = _YesNo.Yes
             End If
             Legend.VertSpacingType = _VertSpacingType.FormatSource2
             Legend.GLabSymDisplayType = _SymbolDisplay.Horizontal
@@ -317,8 +317,8 @@ Partial Module LegendStructures
             Next
 
             Legend.SLabColorSource = _ObjectFormatSource.Single
-            Legend.SLabUseActualSymSize = dcYes
-            Legend.SLabDisplayAsSquares = dcNo
+            Legend.SLabUseActualSymSize = _YesNo.Yes
+            Legend.SLabDisplayAsSquares = _YesNo.No
             Legend.NumSLab = 1
             ReDim Legend.SymbolLabels(Legend.NumSLab)
             For k = 0 To Legend.NumSLab
@@ -349,32 +349,32 @@ Partial Module LegendStructures
             NumLines = 1
             ReDim Line(NumLines)
             For k = 1 To NumLines
-                Line(k).Configure(False, 1, 2, _SymbolShape.None, 0, dcYes, dcYes, Color.Red, "", "", "", "")
+                Line(k).Configure(False, 1, 2, _SymbolShape.None, 0, _YesNo.Yes, _YesNo.Yes, Color.Red, "", "", "", "")
             Next
 
-            Axis(0).DataBar.Active = dcNo
-            Axis(1).DataBar.Active = dcNo
-            Axis(2).DataBar.Active = dcNo
-            Axis(3).DataBar.Active = dcNo
+            Axis(0).DataBar.Active = _YesNo.No
+            Axis(1).DataBar.Active = _YesNo.No
+            Axis(2).DataBar.Active = _YesNo.No
+            Axis(3).DataBar.Active = _YesNo.No
 
 
             With DataLine(0)
-                .Active = dcNo
+                .Active = _YesNo.No
                 .Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 0, 0, 0, 1, 1, Color.Black)
                 .LineAddEnds.SetActive(0)
             End With
             With DataLine(1)
-                .Active = dcNo
+                .Active = _YesNo.No
                 .Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 0, 0, 0, 1, 1, Color.Black)
                 .LineAddEnds.SetActive(0)
             End With
             With DataLine(2)
-                .Active = dcNo
+                .Active = _YesNo.No
                 .Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 1, 0, 0, 1, 1, Color.Black)
                 .LineAddEnds.SetActive(0)
             End With
             With DataLine(3)
-                .Active = dcNo
+                .Active = _YesNo.No
                 .Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 1, 0, 0, 1, 1, Color.Black)
                 .LineAddEnds.SetActive(0)
             End With
@@ -397,25 +397,25 @@ Partial Module LegendStructures
                 Select Case PlotSubType
                     Case _PlotSubType.ResidvsX, _PlotSubType.RStudentvsX, _PlotSubType.ResidvsRow, _PlotSubType.ResidvsXwMdlwLoess, _PlotSubType.ResidvsXwLoess : .Active = 1 : .Txt = StringTable.ReadString(5922)
                     Case _PlotSubType.RidgeReg : .Active = 1 : .Txt = StringTable.ReadString(5922)
-                    Case Else : .Active = dcNo : .Txt = ""
+                    Case Else : .Active = _YesNo.No : .Txt = ""
                 End Select
                 .Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
                 .LineAddEnds.SetActive(1)
             End With
             With GridLine2(1)
-                .Active = dcNo
+                .Active = _YesNo.No
                 .Txt = ""
                 .Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
                 .LineAddEnds.SetActive(1)
             End With
             With GridLine1(0)
-                .Active = dcNo
+                .Active = _YesNo.No
                 .Txt = ""
                 .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
                 .LineAddEnds.SetActive(1)
             End With
             With GridLine2(0)
-                .Active = dcNo
+                .Active = _YesNo.No
                 .Txt = ""
                 .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
                 .LineAddEnds.SetActive(1)
@@ -424,68 +424,68 @@ Partial Module LegendStructures
             ' Variant 19 sets NoInt together with RegLine, CLIndFill and data labels in place of
             ' symbols.
             Select Case d
-                Case 19 : NoInt = dcYes
-                Case Else : NoInt = dcNo
+                Case 19 : NoInt = _YesNo.Yes
+                Case Else : NoInt = _YesNo.No
             End Select
-            CombineGroups = dcNo
+            CombineGroups = _YesNo.No
             Select Case d
                 ' The regression line is on for variants 15, 16, 17, 19, 34 and 35.
-                Case 15, 16, 17, 19, 34, 35 : RegLine.Active = dcYes
-                Case Else : RegLine.Active = dcNo
+                Case 15, 16, 17, 19, 34, 35 : RegLine.Active = _YesNo.Yes
+                Case Else : RegLine.Active = _YesNo.No
             End Select
             RegLine.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
             RegLine.LineAddEnds.SetActive(0)
-            RegLine.Option1 = dcNo
-            RobRegM.Active = dcNo
+            RegLine.Option1 = _YesNo.No
+            RobRegM.Active = _YesNo.No
             RobRegM.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
             RobRegM.LineAddEnds.SetActive(0)
-            RobRegM.Option1 = dcNo
-            RobRegQ.Active = dcNo
+            RobRegM.Option1 = _YesNo.No
+            RobRegQ.Active = _YesNo.No
             RobRegQ.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
             RobRegQ.LineAddEnds.SetActive(0)
-            RobRegQ.Option1 = dcNo
-            LinRegXY.Active = dcNo
+            RobRegQ.Option1 = _YesNo.No
+            LinRegXY.Active = _YesNo.No
             LinRegXY.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
             LinRegXY.LineAddEnds.SetActive(0)
-            LinRegXY.Option1 = dcNo
-            OrthReg.Active = dcNo
+            LinRegXY.Option1 = _YesNo.No
+            OrthReg.Active = _YesNo.No
             OrthReg.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
             OrthReg.LineAddEnds.SetActive(0)
-            OrthReg.Option1 = dcNo
+            OrthReg.Option1 = _YesNo.No
 
-            ResidLine.Active = dcNo
+            ResidLine.Active = _YesNo.No
             ResidLine.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
             ResidLine.LineAddEnds.SetActive(1)
 
-            Poly.Active = dcNo
+            Poly.Active = _YesNo.No
             Poly.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
             Poly.LineAddEnds.SetActive(0)
             Poly.NumCalcs = 200
             Poly.Option1 = 2 'dxdegree
 
             Select Case d
-                Case 19 : CLInd.Active = dcYes
-                Case Else : CLInd.Active = dcNo
+                Case 19 : CLInd.Active = _YesNo.Yes
+                Case Else : CLInd.Active = _YesNo.No
             End Select
-            CLInd.Active = dcNo
+            CLInd.Active = _YesNo.No
             CLInd.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
             CLInd.LineAddEnds.SetActive(0)
             CLInd.NumCalcs = 200
             CLInd.Alpha = 0.05
 
-            CLMean.Active = dcNo
+            CLMean.Active = _YesNo.No
             CLMean.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
             CLMean.LineAddEnds.SetActive(0)
             CLMean.NumCalcs = 200
             CLMean.Alpha = 0.05
 
-            ConBand.Active = dcNo
+            ConBand.Active = _YesNo.No
             ConBand.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
             ConBand.LineAddEnds.SetActive(0)
             ConBand.NumCalcs = 200
             ConBand.Alpha = 0.05
 
-            ProbEllipse.Active = dcNo
+            ProbEllipse.Active = _YesNo.No
             ProbEllipse.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
             ProbEllipse.LineAddEnds.SetActive(0)
             ProbEllipse.NumCalcs = 200
@@ -493,29 +493,29 @@ Partial Module LegendStructures
 
             ' The individual-interval fill is on only for variant 19.
             Select Case d
-                Case 19 : CLIndFill.Active = dcYes
-                Case Else : CLIndFill.Active = dcNo
+                Case 19 : CLIndFill.Active = _YesNo.Yes
+                Case Else : CLIndFill.Active = _YesNo.No
             End Select
             CLIndFill.Initialize(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
-            CLMeanFill.Active = dcNo
+            CLMeanFill.Active = _YesNo.No
             CLMeanFill.Initialize(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
-            ConBandFill.Active = dcNo
+            ConBandFill.Active = _YesNo.No
             ConBandFill.Initialize(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
-            ProbEllipseFill.Active = dcNo
+            ProbEllipseFill.Active = _YesNo.No
             ProbEllipseFill.Initialize(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
-            RegFill.Active = dcNo
+            RegFill.Active = _YesNo.No
             RegFill.Initialize(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
-            PolyFill.Active = dcNo
+            PolyFill.Active = _YesNo.No
             PolyFill.Initialize(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
-            LoessFill.Active = dcNo
+            LoessFill.Active = _YesNo.No
             LoessFill.Initialize(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
-            SplineFill.Active = dcNo
+            SplineFill.Active = _YesNo.No
             SplineFill.Initialize(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
-            MedSmoothFill.Active = dcNo
+            MedSmoothFill.Active = _YesNo.No
             MedSmoothFill.Initialize(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
             Select Case d
-                Case 22 : ConnFill.Active = dcYes
-                Case Else : ConnFill.Active = dcNo
+                Case 22 : ConnFill.Active = _YesNo.Yes
+                Case Else : ConnFill.Active = _YesNo.No
             End Select
 
             ConnFill.Initialize(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
@@ -530,25 +530,25 @@ Partial Module LegendStructures
             Select Case PlotSubType
                 ' Loess smoothing is on only for the two residual subtypes with loess. Loess
                 ' computes 100 points, while the other curves use 200.
-                Case _PlotSubType.ResidvsXwLoess, _PlotSubType.ResidvsXwMdlwLoess : Loess.Active = dcYes
-                Case _PlotSubType.ReferencePlotNoCILines : Loess.Active = dcNo
-                Case Else : Loess.Active = dcNo
+                Case _PlotSubType.ResidvsXwLoess, _PlotSubType.ResidvsXwMdlwLoess : Loess.Active = _YesNo.Yes
+                Case _PlotSubType.ReferencePlotNoCILines : Loess.Active = _YesNo.No
+                Case Else : Loess.Active = _YesNo.No
             End Select
             Loess.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
             Loess.LineAddEnds.SetActive(0)
             Loess.NumCalcs = 100
             Loess.Option1 = 40 'how smooth
-            Loess.Option2 = dcYes
-            Loess.Option3 = dcNo
+            Loess.Option2 = _YesNo.Yes
+            Loess.Option3 = _YesNo.No
 
 
-            MedSmooth.Active = dcNo
+            MedSmooth.Active = _YesNo.No
             MedSmooth.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
             MedSmooth.LineAddEnds.SetActive(0)
             MedSmooth.NumCalcs = 200
             MedSmooth.Option1 = 5 'how smooth
 
-            Spline.Active = dcNo
+            Spline.Active = _YesNo.No
             Spline.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
             Spline.LineAddEnds.SetActive(0)
             Spline.NumCalcs = 200
@@ -556,9 +556,9 @@ Partial Module LegendStructures
 
             Select Case PlotSubType
                 ' Connecting lines are on for VIF, RidgeReg and the two connected subtypes.
-                Case _PlotSubType.VIF, _PlotSubType.RidgeReg, _PlotSubType.OneGroupConnected, _PlotSubType.ManyGroupsConnected : ConnLine.Active = dcYes
-                Case _PlotSubType.BoxCoxLambda : ConnLine.Active = dcNo
-                Case Else : ConnLine.Active = dcNo
+                Case _PlotSubType.VIF, _PlotSubType.RidgeReg, _PlotSubType.OneGroupConnected, _PlotSubType.ManyGroupsConnected : ConnLine.Active = _YesNo.Yes
+                Case _PlotSubType.BoxCoxLambda : ConnLine.Active = _YesNo.No
+                Case Else : ConnLine.Active = _YesNo.No
 
             End Select
 
@@ -566,11 +566,11 @@ Partial Module LegendStructures
             ConnLine.LineAddEnds.SetActive(0)
             ConnLine.Option1 = 1 'how to connect - Overall
 
-            MeanLineVert.Active = dcNo
+            MeanLineVert.Active = _YesNo.No
             MeanLineVert.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 0, 0, 0, 1, 1, Color.Black) 'multi by group
             MeanLineVert.LineAddEnds.SetActive(0)
 
-            MeanLineHort.Active = dcNo
+            MeanLineHort.Active = _YesNo.No
             MeanLineHort.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 1, 0, 0, 1, 1, Color.Black) 'multi by group
             MeanLineHort.LineAddEnds.SetActive(0)
 
@@ -602,10 +602,10 @@ Partial Module LegendStructures
             ' are configured but stay off. Axis(0) and Axis(1) share one label text, and Axis(2)
             ' and Axis(3) share another.
             With Axis(0)
-                .Active = dcYes
+                .Active = _YesNo.Yes
                 .CrossesAxis = ""
-                .TickMajor.ConfigureDefault(dcYes, 1, 6, 0, Color.Black)
-                .TickMinor.ConfigureDefault(dcNo, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(_YesNo.Yes, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(_YesNo.No, 1, 3, 0, Color.Black)
                 Select Case PlotSubType
                     ' VIF uses Scale 2 with LogFormat 1 on every axis; other subtypes use Scale 1
                     ' with LogFormat 0. LogBaseId is 8 in both cases.
@@ -619,10 +619,10 @@ Partial Module LegendStructures
                 .Line.Active = 1
             End With
             With Axis(1)
-                .Active = dcNo
+                .Active = _YesNo.No
                 .CrossesAxis = ""
-                .TickMajor.ConfigureDefault(dcNo, 1, 6, 0, Color.Black)
-                .TickMinor.ConfigureDefault(dcNo, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(_YesNo.No, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(_YesNo.No, 1, 3, 0, Color.Black)
                 Select Case PlotSubType
                     Case _PlotSubType.VIF : .Scale = 2 : .LogBaseId = 8 : .LogFormat = 1
                     Case Else : .Scale = 1 : .LogBaseId = 8 : .LogFormat = 0
@@ -633,10 +633,10 @@ Partial Module LegendStructures
                 .Line.Active = 0
             End With
             With Axis(2)
-                .Active = dcNo
+                .Active = _YesNo.No
                 .CrossesAxis = ""
-                .TickMajor.ConfigureDefault(dcNo, 1, 6, 0, Color.Black)
-                .TickMinor.ConfigureDefault(dcNo, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(_YesNo.No, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(_YesNo.No, 1, 3, 0, Color.Black)
                 Select Case PlotSubType
                     Case _PlotSubType.RidgeReg, _PlotSubType.VIF : .Scale = 2 : .LogBaseId = 8 : .LogFormat = 1
                     Case Else : .Scale = 1 : .LogBaseId = 8 : .LogFormat = 0
@@ -647,10 +647,10 @@ Partial Module LegendStructures
                 .Line.Active = 0
             End With
             With Axis(3)
-                .Active = dcYes
+                .Active = _YesNo.Yes
                 .CrossesAxis = ""
-                .TickMajor.ConfigureDefault(dcYes, 1, 6, 0, Color.Black)
-                .TickMinor.ConfigureDefault(dcNo, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(_YesNo.Yes, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(_YesNo.No, 1, 3, 0, Color.Black)
                 Select Case PlotSubType
                     Case _PlotSubType.RidgeReg, _PlotSubType.VIF : .Scale = 2 : .LogBaseId = 8 : .LogFormat = 1
                     Case Else : .Scale = 1 : .LogBaseId = 8 : .LogFormat = 0
@@ -669,7 +669,7 @@ Partial Module LegendStructures
             Axis(3).Label.InitNormalText11(1, StringTable.ReadString(564971))
             Axis(3).Label.ApplyLayoutPreset(9)
             With Axis(0)
-                .Ref.Active = dcYes
+                .Ref.Active = _YesNo.Yes
                 .Ref.MajorType = 0
                 .Ref.MajorCountIn = 5
                 .Ref.MajorUnitIn = 10
@@ -678,7 +678,7 @@ Partial Module LegendStructures
                 .Ref.MinorType = _MinorMethodType.Count
                 .Ref.MinorCountIn = 5
                 .Ref.MinorList = ""
-                .Ref.ExtendMinorTicks = dcYes
+                .Ref.ExtendMinorTicks = _YesNo.Yes
                 .Ref.MinHold = ""
                 .Ref.MaxHold = ""
                 .Ref.MaxLineStr = ""
@@ -687,7 +687,7 @@ Partial Module LegendStructures
                 .Ref.MinRefPtStr = ""
                 .Ref.Label.InitNormalText10(1, "")
                 .Ref.Label.ApplyLayoutPreset(11)
-                .Ref.Format.SetDefaults(dcNo)
+                .Ref.Format.SetDefaults(_YesNo.No)
                 .Ref.Characters = 8
                 .Ref.NumRefs = 0
                 ' With NumRefs at 0, both arrays hold a single slot at index 0, filled with a zero
@@ -700,12 +700,12 @@ Partial Module LegendStructures
             ' Axis(1) starts from Axis(0)'s reference settings. Its reference and reference label
             ' are then turned off and both HortAlign flags cleared.
             Axis(1).Ref = Axis(0).Ref.Clone
-            Axis(1).Ref.Label.HortAlign(0) = dcNo
-            Axis(1).Ref.Label.HortAlign(1) = dcNo
-            Axis(1).Ref.Active = dcNo
-            Axis(1).Ref.Label.Active = dcNo
+            Axis(1).Ref.Label.HortAlign(0) = _YesNo.No
+            Axis(1).Ref.Label.HortAlign(1) = _YesNo.No
+            Axis(1).Ref.Active = _YesNo.No
+            Axis(1).Ref.Label.Active = _YesNo.No
             With Axis(3).Ref
-                .Active = dcYes
+                .Active = _YesNo.Yes
                 .MajorType = 0
                 .MajorCountIn = 5
                 .MajorUnitIn = 10
@@ -713,7 +713,7 @@ Partial Module LegendStructures
                 .MinorType = _MinorMethodType.Count
                 .MinorCountIn = 5
                 .MinorList = ""
-                .ExtendMinorTicks = dcYes
+                .ExtendMinorTicks = _YesNo.Yes
                 .MinHold = ""
                 .MaxHold = ""
                 .MaxLineStr = ""
@@ -722,7 +722,7 @@ Partial Module LegendStructures
                 .MinRefPtStr = ""
                 .Label.InitNormalText10(1, "")
                 .Label.ApplyLayoutPreset(12)
-                .Format.SetDefaults(dcNo)
+                .Format.SetDefaults(_YesNo.No)
                 .Characters = 8
                 .NumRefs = 0
                 ReDim .RefValue(.NumRefs)
@@ -733,8 +733,8 @@ Partial Module LegendStructures
             ' Axis(2) follows the same pattern, starting from Axis(3)'s reference settings, which
             ' are then turned off.
             Axis(2).Ref = Axis(3).Ref.Clone
-            Axis(2).Ref.Active = dcNo
-            Axis(2).Ref.Label.Active = dcNo
+            Axis(2).Ref.Active = _YesNo.No
+            Axis(2).Ref.Label.Active = _YesNo.No
 
             ' Preset 0 applies to Axis(0) and Axis(1), preset 1 to Axis(2) and Axis(3).
             Axis(0).GridMajor.ApplyPreset(0)
@@ -748,7 +748,7 @@ Partial Module LegendStructures
 
             ' Sunflower defaults start inactive with 10 by 10 bins, 90 Z bins and at most 40
             ' petals.
-            Sun.Active = dcNo
+            Sun.Active = _YesNo.No
             Sun.NumXBins = 10
             Sun.NumYBins = 10
             Sun.NumZBins = 90
@@ -758,15 +758,15 @@ Partial Module LegendStructures
 
             ' Border plots default to on along the horizontal side and off along the vertical
             ' side.
-            BorderBoxHort.InitializeDefaults(dcYes)
-            BorderBoxVert.InitializeDefaults(dcNo)
-            BorderDotHort.ApplyDefaults(dcYes)
-            BorderDotVert.ApplyDefaults(dcNo)
-            BorderDTraceHort.SetDefaults(dcYes)
+            BorderBoxHort.InitializeDefaults(_YesNo.Yes)
+            BorderBoxVert.InitializeDefaults(_YesNo.No)
+            BorderDotHort.ApplyDefaults(_YesNo.Yes)
+            BorderDotVert.ApplyDefaults(_YesNo.No)
+            BorderDTraceHort.SetDefaults(_YesNo.Yes)
 
-            BorderDTraceVert.SetDefaults(dcNo)
-            BorderHistoHort.SetDefaults(dcYes)
-            BorderHistoVert.SetDefaults(dcNo)
+            BorderDTraceVert.SetDefaults(_YesNo.No)
+            BorderHistoHort.SetDefaults(_YesNo.Yes)
+            BorderHistoVert.SetDefaults(_YesNo.No)
 
             ' Both border orders are identity orders over 0 to 3.
             ReDim BorderOrderHort(3)
@@ -779,7 +779,7 @@ Partial Module LegendStructures
                 BorderOrderVert(k) = k
             Next
 
-            RegLine.Option1 = dcNo
+            RegLine.Option1 = _YesNo.No
 
 
         End Sub
