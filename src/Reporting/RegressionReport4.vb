@@ -78,5 +78,29 @@ Module RegressionReport4
             End If
         End If
     End Sub
+    ''' <summary>
+    ''' Robust regression by iterative reweighting: one weighted fit per iteration (FitRobustRegression),
+    ''' then the residual scale and quartiles for the next weights (ComputeRobustStats). Iterations stop
+    ''' after MaxIters, or once the largest beta change falls below MinBetaChng after the first pass;
+    ''' iter is left one past the last completed fit, as the iteration tables read it.
+    ''' </summary>
+    Public Sub RunRobustRegression(ByRef MR As PlotStructures.MRType, ByRef MF As ZENDEZO.PanelFrm)
+        ReDim MR.Rob.MAD(MR.Rob.MaxIters)
+        ReDim MR.Rob.R25(MR.Rob.MaxIters)
+        ReDim MR.Rob.R50(MR.Rob.MaxIters)
+        ReDim MR.Rob.R75(MR.Rob.MaxIters)
+        ReDim MR.Rob.R100(MR.Rob.MaxIters)
+        ReDim MR.Rob.RobustLimit(MR.Rob.MaxIters)
+        ReDim MR.Rob.MaxChange(MR.Rob.MaxIters)
+        ReDim MR.Rob.Beta(MR.Rob.MaxIters, MR.NX)
+        ReDim MR.Rob.LastBeta(MR.NX)
+        With MR.Rob
+            For .iter = 0 To .MaxIters
+                RegressionEngine.FitRobustRegression(MR, MF)
+                RegressionEngine.ComputeRobustStats(MR, MF)
+                If MR.Rob.MaxChange(MR.Rob.iter) < MR.Rob.MinBetaChng And MR.Rob.iter > 0 Then .iter = .iter + 1 : Exit For
+            Next
+        End With
+    End Sub
 End Module
 End Namespace
