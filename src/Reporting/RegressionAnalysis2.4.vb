@@ -113,7 +113,7 @@ Partial Friend NotInheritable Class RegressionAnalysis2
         StyleMapper.AppendLine(ParentPanel.RichTextBox_Notes, StringTable.ReadString(597025))
         Call CriticalValueTable.ResetOmnibusResult(NormTestB)
         If Regression.N > 0 Then
-            Call RegressionReport3.ComputeEqualVariance(CInt(Regression.N), Regression.LevGroups, ResidualArray, XValues, Regression.Alpha, Regression.LT)
+            Call RegressionReport3.ComputeEqualVariance(CInt(Regression.N), Regression.LevGroups, ResidualArray, XValues, Regression.Alpha, Regression.VarianceType)
             Call RegressionReport3.ComputeLackOfFit(XValues, YValues, Weights, Regression)
             Call RegressionReport3.ComputeRegressionMoments(CInt(Regression.N), MomentSum, 0, ResidualArray, XValues, NormTestB.MaxMoments, MomentArray, StudentResiduals, ParentPanel)
             Call CriticalValueTable.ComputeMomentTests(MomentSum, MomentArray, StudentResiduals, NormTestB)
@@ -123,7 +123,7 @@ Partial Friend NotInheritable Class RegressionAnalysis2
             Call ArraySorter.SortLeadingDoubles(CInt(Regression.N), ResidualArray)
             Call ShapiroWilk.ShapiroWilkTest(CInt(Regression.N), ResidualArray, Regression.SWilk, Regression.SWilkProb, NormalityFlag)
 
-            Call ShapiroWilk.AndersonDarlingTest(CInt(Regression.N), ResidualArray, 2, Regression.AD, Regression.ADProb, NormalityFlag)
+            Call ShapiroWilk.AndersonDarlingTest(CInt(Regression.N), ResidualArray, 2, Regression.AndersonDarlingStatistic, Regression.ADProb, NormalityFlag)
             ChartHelpers.PollForCancel()
 
         End If
@@ -143,18 +143,18 @@ Partial Friend NotInheritable Class RegressionAnalysis2
         'Compute DW Statistic
         If Math.Abs(WeightedSquares) > GlobalSettings.ChartScale Then
             ' Example: a squared difference sum of 3.2 over a weighted square sum of 2 gives 1.6.
-            Regression.DW.DW = SquaredDiffSum / WeightedSquares
+            Regression.DurbinWatsonTest.DW = SquaredDiffSum / WeightedSquares
         Else
             ' ZWarn decides the third title line in BuildReport, so ComputeDiagnostics must run
             ' first.
             Regression.ZWarn = 1
-            Regression.DW.DW = -1.7E+308
+            Regression.DurbinWatsonTest.DW = -1.7E+308
         End If
     End Sub
 
     Private Sub BuildReport()
         MainReport.Ptt.Title = TitleLines(1)
-        MainReport.Ptt.Line1a = StringTable.ReadString(981933) & Regression.Collab(Regression.Yp) & StringTable.ReadString(981968) & Regression.Collab(Regression.Xp)
+        MainReport.Ptt.Line1a = StringTable.ReadString(981933) & Regression.Collab(Regression.YPartition) & StringTable.ReadString(981968) & Regression.Collab(Regression.XPartition)
         MainReport.Ptt.Line1b = ""
         ' When neither a weight nor a frequency variable is set, Line2a keeps its previous value.
         If Regression.Wv > 0 And Regression.F_V > 0 Then

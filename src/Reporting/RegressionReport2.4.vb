@@ -211,7 +211,7 @@ Partial Friend NotInheritable Class RegressionReport2
 
 		CriticalValueTable.ResetOmnibusResult(_normalityResults)
 		If (_regression.N > 0) Then
-			RegressionReport3.ComputeEqualVariance(CInt(_regression.N), _regression.LevGroups, _residualValues, _rankedY, _regression.Alpha, _regression.LT)
+			RegressionReport3.ComputeEqualVariance(CInt(_regression.N), _regression.LevGroups, _residualValues, _rankedY, _regression.Alpha, _regression.VarianceType)
 			RegressionReport3.ComputeLackOfFit(_rankedY, _scoresBuffer, _observationWeights, _regression)
 			RegressionReport3.ComputeRegressionMoments(CInt(_regression.N), _cumulativeSum, 0, _residualValues, _rankedY, _normalityResults.MaxMoments, _expectedValues, _weightVector, _panelForm)
 			CriticalValueTable.ComputeMomentTests(_cumulativeSum, _expectedValues, _weightVector, _normalityResults)
@@ -220,7 +220,7 @@ Partial Friend NotInheritable Class RegressionReport2
 			' Anderson-Darling.
 			ArraySorter.SortLeadingDoubles(CInt(_regression.N), _residualValues)
 			ShapiroWilk.ShapiroWilkTest(CInt(_regression.N), _residualValues, _regression.SWilk, _regression.SWilkProb, _rowCounter)
-			ShapiroWilk.AndersonDarlingTest(CInt(_regression.N), _residualValues, 2, _regression.AD, _regression.ADProb, _rowCounter)
+			ShapiroWilk.AndersonDarlingTest(CInt(_regression.N), _residualValues, 2, _regression.AndersonDarlingStatistic, _regression.ADProb, _rowCounter)
 
 			ChartHelpers.PollForCancel()
 		End If
@@ -241,11 +241,11 @@ Partial Friend NotInheritable Class RegressionReport2
 		If (System.Math.Abs(_yMin) > GlobalSettings.ChartScale) Then
 			' DW = sum of squared successive differences / sum of squared residuals. For example,
 			' 36/18 = 2.
-			_regression.DW.DW = _scaledValue / _yMin
+			_regression.DurbinWatsonTest.DW = _scaledValue / _yMin
 		Else
 			' A near-zero denominator flags a warning instead of dividing.
 			_regression.ZWarn = 1
-			_regression.DW.DW = -1.7E+308
+			_regression.DurbinWatsonTest.DW = -1.7E+308
 		End If
 	End Sub
 

@@ -264,7 +264,7 @@ Partial Friend NotInheritable Class RegressionReport2
 							' exceeds ChartScale and neither value is the marker. For example, a
 							' residual of 2 on a Y of 40 gives 5. When ChartScale is not negative,
 							' this also keeps Y away from zero.
-							If Abs(_rowData.YValue) > GlobalSettings.ChartScale And _rowData.YValue <> -1.7e+308 And _rowData.Residual <> -1.7e+308 Then _dfValues(7) = ListSamples.FormatNumberValue(Abs(_rowData.Residual / _rowData.YValue) * 100, _regression.FmtPr)
+							If Abs(_rowData.YValue) > GlobalSettings.ChartScale And _rowData.YValue <> -1.7e+308 And _rowData.Residual <> -1.7e+308 Then _dfValues(7) = ListSamples.FormatNumberValue(Abs(_rowData.Residual / _rowData.YValue) * 100, _regression.FormatProbability)
 							AutoReportModule.AppendValues(_dfValues(1), _regression.Dbl, _dfValues(2), _regression.Dbl, _dfValues(3), _regression.Dbl, _dfValues(4), _regression.Dbl, _dfValues(5), _regression.Dbl, _dfValues(6), _regression.Dbl, _dfValues(7), _regression.Dbl, _output, "", 0)
 							End If
 

@@ -334,7 +334,7 @@ Namespace Reporting
 
             If _linReg.N > 0 Then
 
-                RegressionReport3.ComputeEqualVariance(CInt(_linReg.N), _linReg.LevGroups, _standardErrors, _xValues, _linReg.Alpha, _linReg.LT)
+                RegressionReport3.ComputeEqualVariance(CInt(_linReg.N), _linReg.LevGroups, _standardErrors, _xValues, _linReg.Alpha, _linReg.VarianceType)
 
                 RegressionReport3.ComputeLackOfFit(_xValues, ResponseMatrix, ItemVariances, _linReg)
 
@@ -350,7 +350,7 @@ Namespace Reporting
 
                 ShapiroWilk.ShapiroWilkTest(CInt(_linReg.N), _standardErrors, _linReg.SWilk, _linReg.SWilkProb, _column)
 
-                ShapiroWilk.AndersonDarlingTest(CInt(_linReg.N), _standardErrors, 2, _linReg.AD, _linReg.ADProb, _column)
+                ShapiroWilk.AndersonDarlingTest(CInt(_linReg.N), _standardErrors, 2, _linReg.AndersonDarlingStatistic, _linReg.ADProb, _column)
 
                 ChartHelpers.PollForCancel()
 
@@ -376,12 +376,12 @@ Namespace Reporting
             ' instead.
             If System.Math.Abs(_marginValue) > GlobalSettings.ChartScale Then
 
-                _linReg.DW.DW = _partialSum / _marginValue
+                _linReg.DurbinWatsonTest.DW = _partialSum / _marginValue
 
             Else
 
                 _linReg.ZWarn = 1
-                _linReg.DW.DW = -1.7E+308
+                _linReg.DurbinWatsonTest.DW = -1.7E+308
 
             End If
 

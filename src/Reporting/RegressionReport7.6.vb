@@ -243,7 +243,7 @@ Partial Friend NotInheritable Class RegressionReport7
                     ' is the sentinel, which keeps near-zero responses out of the divisor. A
                     ' residual of 2 with Y of 40 gives 5. Otherwise column 7 stays empty.
                     If System.Math.Abs(_currentRow.ResponseMatrix) > GlobalSettings.ChartScale And _currentRow.ResponseMatrix <> -1.7E+308 And _currentRow.Residual <> -1.7E+308 Then
-                        Results(7) = ListSamples.FormatNumberValue(System.Math.Abs(_currentRow.Residual / _currentRow.ResponseMatrix) * 100, _linReg.FmtPr) 'not the residual
+                        Results(7) = ListSamples.FormatNumberValue(System.Math.Abs(_currentRow.Residual / _currentRow.ResponseMatrix) * 100, _linReg.FormatProbability) 'not the residual
                     End If
                     AutoReportModule.AppendValues(Results(1), _linReg.Dbl, Results(2), _linReg.Dbl, Results(3), _linReg.Dbl, Results(4), _linReg.Dbl, Results(5), _linReg.Dbl, Results(6), _linReg.Dbl, Results(7), _linReg.Dbl, _reportState, "", 0)
                     'End case 3
