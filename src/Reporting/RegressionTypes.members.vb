@@ -159,6 +159,67 @@ Partial Module RegressionTypes
 
     End Structure
 
+    Partial Structure LinearRegressionResult
+        Public Totals() As Double
+        Public XValues As Double
+        Public YValues As Double
+        Public Frequency As Double
+        Public Weights As Double
+        Public Residual As Double
+        Public RStudent As Double
+        Public LeverageValue As Double
+        Public LeverageObject As Double
+        Public XValue As Double
+        Public YValue As Double
+        Public Weight As Double
+        Public Hat As Double
+        Public Predicted As Double
+        Public MeanLimits As Constants.ConLimitType
+        Public IndividualLimits As Constants.ConLimitType
+        Public StandardizedResidual As Double
+        Public MeanBand As Constants.ConLimitType
+        Public IndividualBand As Constants.ConLimitType
+        Public CooksD As Double
+        Public Dffits As Double
+        Public Dfbetas() As Double
+        Public CovRatio As Double
+        Public InverseX As Double
+        Public InverseXLimits As Constants.ConLimitType
+        Public Sums() As Double
+        Public X As Double
+        Public Y As Double
+        Public HatDiagonal As Double
+        Public MeanInterval As Constants.ConLimitType
+        Public PredictionInterval As Constants.ConLimitType
+        Public StdResidual As Double
+        Public ConfidenceBand As Constants.ConLimitType
+        Public PredictionBand As Constants.ConLimitType
+        Public PressResidual As Double
+        Public InverseInterval As Constants.ConLimitType
+        Public PredictionLimits As Constants.ConLimitType
+        Public ResidualStdError As Double
+        Public PredictedX As Double
+        Public InverseLimits As Constants.ConLimitType
+        Public InverseMeanLimits As Constants.ConLimitType
+        Public BandLimits As Constants.ConLimitType
+        Public _xValues As Double
+        Public ResponseMatrix As Double
+        Public ItemVariances As Double
+        Public _cacheObject As Double
+        Public _pendingValue As Double
+        Public PredictedStdError As Double
+        Public ExpectedValue As Double
+        Public HalfNormalLimits As Constants.ConLimitType
+        Public PredictedLimits As Constants.ConLimitType
+        Public StudentLimits As Constants.ConLimitType
+    End Structure
+
+    Partial Structure DemingRegGroupType
+        Public N As Double
+        Public Y(,) As Double
+        Public X(,) As Double
+    End Structure
+
 End Module
 
 End Namespace
