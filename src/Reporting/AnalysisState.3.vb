@@ -14,9 +14,9 @@ Partial Friend NotInheritable Class AnalysisState
 		ReDim ReportData(BlockSize)
 		ReDim ValueIndices(_dataSet.NumVars)
 		For PlotWidth = 1 To _dataSet.NumVars
-			ValueIndices(PlotWidth) = _dataSet.Model.Vars(PlotWidth).Var.VarNo
+			ValueIndices(PlotWidth) = _dataSet.ModelKind.Vars(PlotWidth).Var.VarNo
 		Next PlotWidth
-		_dataSet.Model.Cat = New LogLinearModels.MLCatType(_dataSet.NumCats) {}
+		_dataSet.ModelKind.Cat = New LogLinearModels.MLCatType(_dataSet.NumCats) {}
 		_records = New CoxModels.CoxRegDataType(CohortCount) {}
 		
 		_dataSet.NumRows = 0
@@ -119,7 +119,7 @@ Partial Friend NotInheritable Class AnalysisState
 								ZoomLevel = PointSize + _dataSet.NumXs
 								' Wdrw.Total advances together with NumRows, so this indexes the
 								' same record as the With block.
-								ModelFitting.AddUniqueObject(ReportData(_dataSet.Model.Vars(ZoomLevel).Var.VarNo), _dataSet.Model.Vars(ZoomLevel).Var.DataType, _dataSet.Model.Cat(PointSize).NumC, _dataSet.Model.Cat(PointSize).C, _records(_dataSet.Wdrw.Total).CI(PointSize))
+								ModelFitting.AddUniqueObject(ReportData(_dataSet.ModelKind.Vars(ZoomLevel).Var.VarNo), _dataSet.ModelKind.Vars(ZoomLevel).Var.DataType, _dataSet.ModelKind.Cat(PointSize).NumC, _dataSet.ModelKind.Cat(PointSize).C, _records(_dataSet.Wdrw.Total).CI(PointSize))
 							Next PointSize
 						End If
 						If _dataSet.WeightVar > 0 Then
@@ -183,38 +183,38 @@ Partial Friend NotInheritable Class AnalysisState
 		If _dataSet.NumCats > 0 Then
 			For PlotWidth = 1 To _dataSet.NumCats
 				FontSize = PlotWidth + _dataSet.NumXs
-				With _dataSet.Model.Cat(PlotWidth)
-					CellClassifier.ReorderIndices(.NumC, .C, .CI, .CIS, _dataSet.Model.Vars(FontSize).Var)
+				With _dataSet.ModelKind.Cat(PlotWidth)
+					CellClassifier.ReorderIndices(.NumC, .C, .CI, .CIS, _dataSet.ModelKind.Vars(FontSize).Var)
 				End With
-				_dataSet.Model.Vars(FontSize).NumLevels = _dataSet.Model.Cat(PlotWidth).NumC
+				_dataSet.ModelKind.Vars(FontSize).NumLevels = _dataSet.ModelKind.Cat(PlotWidth).NumC
 			Next PlotWidth
 			' Must run after ReorderIndices: CIS maps each first-seen level index to its reordered
 			' position.
 			For SliceCount = 1 To _dataSet.NumRows
 				With _records(SliceCount)
 					For PlotWidth = 1 To _dataSet.NumCats
-						.CI(PlotWidth) = _dataSet.Model.Cat(PlotWidth).CIS(.CI(PlotWidth))
+						.CI(PlotWidth) = _dataSet.ModelKind.Cat(PlotWidth).CIS(.CI(PlotWidth))
 					Next PlotWidth
 				End With
 			Next SliceCount
 			
-			Call ModelBuilder2.LoadCategories(1, _dataSet.NumXs, _dataSet.NumCats, _dataSet.NumInts, CategoryKind, _dataSet.Model)
+			Call ModelBuilder2.LoadCategories(1, _dataSet.NumXs, _dataSet.NumCats, _dataSet.NumInts, CategoryKind, _dataSet.ModelKind)
 		End If
 		
-		If (Len(_dataSet.Model.FormError) > 0) Then
-			_dataSet.FormError = _dataSet.Model.FormError
+		If (Len(_dataSet.ModelKind.FormError) > 0) Then
+			_dataSet.FormError = _dataSet.ModelKind.FormError
 			Exit Sub
 		End If
 		
-		Call ModelFitting.BuildTermsAndDesign(_dataSet.Model)
-		If Len(_dataSet.Model.FormError) > 0 Then
-			_dataSet.FormError = _dataSet.Model.FormError
+		Call ModelFitting.BuildTermsAndDesign(_dataSet.ModelKind)
+		If Len(_dataSet.ModelKind.FormError) > 0 Then
+			_dataSet.FormError = _dataSet.ModelKind.FormError
 			Exit Sub
 		End If
-		Call ModelBuilder2.BuildContrastMatrices(_dataSet.NumXs, _dataSet.NumCats, _dataSet.Model)
-		_dataSet.NumModelXs = _dataSet.Model.NumXs
+		Call ModelBuilder2.BuildContrastMatrices(_dataSet.NumXs, _dataSet.NumCats, _dataSet.ModelKind)
+		_dataSet.NumModelXs = _dataSet.ModelKind.NumXs
 		CoxComputation.BuildDesignMatrix(_dataSet, _records)
-		_model.NumActiveXs = _dataSet.Model.NumXs
+		_model.NumActiveXs = _dataSet.ModelKind.NumXs
 		ReDim _model.XDNum(_model.NumActiveXs)
 		For PlotWidth = 1 To _model.NumActiveXs
 			_model.XDNum(PlotWidth) = PlotWidth

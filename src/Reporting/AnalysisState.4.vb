@@ -10,11 +10,11 @@ Namespace Reporting
             If _dataSet.Method = 0 Then
                 ' No selection -- fit the full model and each model with one term removed
 
-                ReDim _dataSet.LastStepInModel(_dataSet.Design.NumXs)
+                ReDim _dataSet.LastStepInModel(_dataSet.ModelKind.NumXs)
 
-                _model.NumActiveXs = _dataSet.Design.NumXs '  Start with Full Model
+                _model.NumActiveXs = _dataSet.ModelKind.NumXs '  Start with Full Model
                 If OutlierCount <> 0 Then
-                    For DisplayMode = 1 To _dataSet.Design.NumTerms
+                    For DisplayMode = 1 To _dataSet.ModelKind.NumTerms
                         ChartHelpers.PollForCancel()
                         ' Work on a clone so the drop-one fits leave _model as the full model for
                         ' the fit below.
@@ -22,10 +22,10 @@ Namespace Reporting
 
                         ' Keep every X whose term is not DisplayMode. Example: with 5 Xs and term
                         ' 2 owning Xs 3 and 4, XDNum becomes 1, 2, 5 and NumActiveXs becomes 3.
-                        ReDim ReducedCoxModel.XDNum(_dataSet.Design.NumXs)
+                        ReDim ReducedCoxModel.XDNum(_dataSet.ModelKind.NumXs)
                         FontSize = 0
-                        For PlotWidth = 1 To _dataSet.Design.NumXs
-                            If _dataSet.Design.df(PlotWidth).Term <> DisplayMode Then
+                        For PlotWidth = 1 To _dataSet.ModelKind.NumXs
+                            If _dataSet.ModelKind.df(PlotWidth).Term <> DisplayMode Then
                                 FontSize = FontSize + 1
                                 ReducedCoxModel.XDNum(FontSize) = PlotWidth
                             End If
@@ -33,7 +33,7 @@ Namespace Reporting
                         ReducedCoxModel.NumActiveXs = FontSize
 
                         Call CoxComputation.FitModel(_dataSet, ReducedCoxModel, _records, _panel)
-                        _dataSet.Design.Terms(DisplayMode).LogLike = ReducedCoxModel.LogLike
+                        _dataSet.ModelKind.Terms(DisplayMode).LogLike = ReducedCoxModel.LogLike
                     Next DisplayMode
                 End If
                 ' Fit the Full Model
@@ -67,19 +67,19 @@ Namespace Reporting
                 If Len(_dataSet.ErrorMessage) > 0 Then Exit Sub
 
                 ' Set sequence to step 1, order added terms will be put in model
-                ReDim _dataSet.LastStepInModel(_dataSet.Design.NumXs)
+                ReDim _dataSet.LastStepInModel(_dataSet.ModelKind.NumXs)
                 ' In this branch LastStepInModel is indexed by X and sized NumXs. The stepwise
                 ' branch indexes it by term and sizes it NumTerms.
-                For PlotWidth = 1 To _dataSet.Design.NumXs
+                For PlotWidth = 1 To _dataSet.ModelKind.NumXs
                     _dataSet.LastStepInModel(PlotWidth) = 1
                 Next
 
                 ' **** step 2-n, Sequentially add terms to model ****
             Else ' Forward Selection
 
-                ReDim _dataSet.LastStepInModel(_dataSet.Design.NumTerms)
+                ReDim _dataSet.LastStepInModel(_dataSet.ModelKind.NumTerms)
                 ' Each step adds at most one term, so more steps than terms could never be used.
-                If _dataSet.NumStepsInOutput > _dataSet.Design.NumTerms Then _dataSet.NumStepsInOutput = _dataSet.Design.NumTerms
+                If _dataSet.NumStepsInOutput > _dataSet.ModelKind.NumTerms Then _dataSet.NumStepsInOutput = _dataSet.ModelKind.NumTerms
                 WindowSize = 100
                 PoissonCount = 0
 
@@ -99,12 +99,12 @@ Namespace Reporting
                     IterationCount = 0
                     ' Fit each model
 
-                    Call ModelFitting.BuildActiveDfIndex(_dataSet.Design, ReducedCoxModel.XDNum, _dataSet.LastStepInModel, Precision)
+                    Call ModelFitting.BuildActiveDfIndex(_dataSet.ModelKind, ReducedCoxModel.XDNum, _dataSet.LastStepInModel, Precision)
 
                     DecimalPlaces = 0
-                    For DisplayMode = 1 To _dataSet.Design.NumTerms
+                    For DisplayMode = 1 To _dataSet.ModelKind.NumTerms
 
-                        If ModelFitting.IsTermSubsetActive(DisplayMode, _dataSet.Hierarchy, _dataSet.Design, _dataSet.LastStepInModel) = 1 Then
+                        If ModelFitting.IsTermSubsetActive(DisplayMode, _dataSet.Hierarchy, _dataSet.ModelKind, _dataSet.LastStepInModel) = 1 Then
                             ' Add Term
                             FontSize = Precision
                             ' DecimalPlaces still holds the previous candidate's NumDF. Zero those
@@ -119,10 +119,10 @@ Namespace Reporting
                             ' Candidate Xs are appended after the first Precision slots, which
                             ' hold the Xs already in the model.
                             FontSize = Precision
-                            DecimalPlaces = _dataSet.Design.Terms(DisplayMode).NumDF
+                            DecimalPlaces = _dataSet.ModelKind.Terms(DisplayMode).NumDF
                             For MaxLevel = 1 To DecimalPlaces
                                 FontSize = FontSize + 1
-                                ReducedCoxModel.XDNum(FontSize) = _dataSet.Design.Terms(DisplayMode).df(MaxLevel)
+                                ReducedCoxModel.XDNum(FontSize) = _dataSet.ModelKind.Terms(DisplayMode).df(MaxLevel)
                             Next
 
                             ReducedCoxModel.NumActiveXs = FontSize
@@ -196,15 +196,15 @@ Namespace Reporting
                     If ReducedCoxModel.NumActiveXs > 1 And _dataSet.Method = 2 Then
                         Do
                             LegendPosition = 0
-                            For XTickCount = 1 To _dataSet.Design.NumTerms
-                                If ModelFitting.CanAddTerm(XTickCount, _dataSet.Hierarchy, _dataSet.Design, _dataSet.LastStepInModel) = 1 Then
+                            For XTickCount = 1 To _dataSet.ModelKind.NumTerms
+                                If ModelFitting.CanAddTerm(XTickCount, _dataSet.Hierarchy, _dataSet.ModelKind, _dataSet.LastStepInModel) = 1 Then
                                     ColorIndex = 0
                                     _dataSet.LastStepInModel(XTickCount) = 0
-                                    For ReportYear = 1 To _dataSet.Design.NumTerms
-                                        If ModelFitting.IsTermSubsetActive(ReportYear, _dataSet.Hierarchy, _dataSet.Design, _dataSet.LastStepInModel) = 1 And ReportYear <> XTickCount Then
+                                    For ReportYear = 1 To _dataSet.ModelKind.NumTerms
+                                        If ModelFitting.IsTermSubsetActive(ReportYear, _dataSet.Hierarchy, _dataSet.ModelKind, _dataSet.LastStepInModel) = 1 And ReportYear <> XTickCount Then
                                             _dataSet.LastStepInModel(ReportYear) = 1
 
-                                            Call ModelFitting.BuildActiveDfIndex(_dataSet.Design, ReducedCoxModel.XDNum, _dataSet.LastStepInModel, Precision)
+                                            Call ModelFitting.BuildActiveDfIndex(_dataSet.ModelKind, ReducedCoxModel.XDNum, _dataSet.LastStepInModel, Precision)
 
                                             ReducedCoxModel.NumActiveXs = Precision
 

@@ -10,24 +10,24 @@ Namespace Reporting
             Dim Codes(), Order() As Integer
 
             StyleMapper.AppendLine(Panel.RichTextBox_Notes, StringTable.ReadString(824021))
-            PrimaryCell.Counts.Total = ProcDataHelpers.GetNonEmptyRowCount()
+            PrimaryCell.LikelihoodCounts.Total = ProcDataHelpers.GetNonEmptyRowCount()
 
-            If PrimaryCell.Counts.Total < 1 Then
+            If PrimaryCell.LikelihoodCounts.Total < 1 Then
                 PrimaryCell.FormError = StringTable.ReadString(1192951)
                 Exit Sub
             End If
 
-            ReDim YValues(PrimaryCell.Cat.NumXVars)
-            ReDim XValues(PrimaryCell.Cat.NumXVars)
+            ReDim YValues(PrimaryCell.Model.NumXVars)
+            ReDim XValues(PrimaryCell.Model.NumXVars)
             Intensity = 0
             ReDim Lookup(Zoom)
             Capacity = 0
-            ReDim Observations(PrimaryCell.Counts.Total)
-            ReDim PrimaryCell.Cat.Cat(PrimaryCell.NumXCats)
+            ReDim Observations(PrimaryCell.LikelihoodCounts.Total)
+            ReDim PrimaryCell.Model.Cat(PrimaryCell.NumXCats)
             PrimaryCell.NCats = 0
 
             ' Every 20 rows, check for cancel and report progress.
-            For Page = 1 To PrimaryCell.Counts.Total
+            For Page = 1 To PrimaryCell.LikelihoodCounts.Total
                 If Page Mod 20 = 0 Then
                     ChartHelpers.PollForCancel()
                     StyleMapper.AppendLine(Panel.RichTextBox_Notes, StringTable.ReadString(946235) & Page)
@@ -66,7 +66,7 @@ Namespace Reporting
                             ' trains only when its validation value is 1.
                             If PrimaryCell.Validate = 0 Then
                                 .Validate = 1
-                            ElseIf Lookup(PrimaryCell.Cat.Vars(PrimaryCell.Validate).Var.VarNo) = 1 Then
+                            ElseIf Lookup(PrimaryCell.Model.Vars(PrimaryCell.Validate).Var.VarNo) = 1 Then
                                 .Validate = 1
                             Else
                                 .Validate = 0
@@ -77,7 +77,7 @@ Namespace Reporting
                             ReDim .CI(PrimaryCell.NumXCats)
                             ReDim .X(PrimaryCell.NumXVars)
                             If [Option] = 0 And Precision = 0 Then
-                                ModelFitting.AddUniqueObject(Lookup(PrimaryCell.Cat.Vars(PrimaryCell.yVar).Var.VarNo), PrimaryCell.Cat.Vars(PrimaryCell.yVar).Var.DataType, PrimaryCell.Cat.Cat(0).NumC, PrimaryCell.Cat.Cat(0).C, Observations(Capacity).CI(0)) 'Get CI for dep var
+                                ModelFitting.AddUniqueObject(Lookup(PrimaryCell.Model.Vars(PrimaryCell.yVar).Var.VarNo), PrimaryCell.Model.Vars(PrimaryCell.yVar).Var.DataType, PrimaryCell.Model.Cat(0).NumC, PrimaryCell.Model.Cat(0).C, Observations(Capacity).CI(0)) 'Get CI for dep var
                             Else
                                 ' Level index 0 marks a row with a missing response or weight, and
                                 ' later sends it to the separate high score.
@@ -86,7 +86,7 @@ Namespace Reporting
                             If PrimaryCell.wVar = 0 Then
                                 .Weight = 1
                             ElseIf Not Values(PrimaryCell.wFlag).IsMissing Then
-                                .Weight = CDbl(Lookup(PrimaryCell.Cat.Vars(PrimaryCell.wFlag).Var.VarNo))
+                                .Weight = CDbl(Lookup(PrimaryCell.Model.Vars(PrimaryCell.wFlag).Var.VarNo))
                                 ' A zero or negative weight is set to 0 and counted as a weight
                                 ' failure.
                                 If .Weight <= 0 Then
@@ -101,13 +101,13 @@ Namespace Reporting
                             ' Each kept row is counted under one heading only: missing response
                             ' first, then bad weight, then validation, else used.
                             If [Option] = 1 Then
-                                PrimaryCell.Counts.YMissing = PrimaryCell.Counts.YMissing + 1
+                                PrimaryCell.LikelihoodCounts.YMissing = PrimaryCell.LikelihoodCounts.YMissing + 1
                             ElseIf Precision = 1 Then
-                                PrimaryCell.Counts.FMissing = PrimaryCell.Counts.FMissing + 1
+                                PrimaryCell.LikelihoodCounts.FMissing = PrimaryCell.LikelihoodCounts.FMissing + 1
                             ElseIf .Validate = 0 Then
-                                PrimaryCell.Counts.Validation = PrimaryCell.Counts.Validation + 1
+                                PrimaryCell.LikelihoodCounts.Validation = PrimaryCell.LikelihoodCounts.Validation + 1
                             Else
-                                PrimaryCell.Counts.Used = PrimaryCell.Counts.Used + 1
+                                PrimaryCell.LikelihoodCounts.Used = PrimaryCell.LikelihoodCounts.Used + 1
                             End If
 
                             ' Validation rows stay in the data but carry no weight, so Intensity
@@ -118,7 +118,7 @@ Namespace Reporting
 
                             If PrimaryCell.NumXVars > 0 Then
                                 For Revision = 1 To PrimaryCell.NumXVars
-                                    Skew = CDbl(Lookup(PrimaryCell.Cat.Vars(Revision).Var.VarNo))
+                                    Skew = CDbl(Lookup(PrimaryCell.Model.Vars(Revision).Var.VarNo))
                                     .X(Revision) = Skew
                                     ' The first kept row seeds the minimum (YValues) and maximum
                                     ' (XValues).
@@ -134,15 +134,15 @@ Namespace Reporting
                             If PrimaryCell.NumXCats > 0 Then
                                 For Revision = 1 To PrimaryCell.NumXCats
                                     Bucket = Revision + PrimaryCell.NumXVars
-                                    ModelFitting.AddUniqueObject(Lookup(PrimaryCell.Cat.Vars(Bucket).Var.VarNo), PrimaryCell.Cat.Vars(Bucket).Var.DataType, PrimaryCell.Cat.Cat(Revision).NumC, PrimaryCell.Cat.Cat(Revision).C, Observations(Capacity).CI(Revision))
+                                    ModelFitting.AddUniqueObject(Lookup(PrimaryCell.Model.Vars(Bucket).Var.VarNo), PrimaryCell.Model.Vars(Bucket).Var.DataType, PrimaryCell.Model.Cat(Revision).NumC, PrimaryCell.Model.Cat(Revision).C, Observations(Capacity).CI(Revision))
                                 Next Revision
                             End If
                         End With
                     Else
-                        PrimaryCell.Counts.XMissing = PrimaryCell.Counts.XMissing + 1 'keep track of missing X observations
+                        PrimaryCell.LikelihoodCounts.XMissing = PrimaryCell.LikelihoodCounts.XMissing + 1 'keep track of missing X observations
                     End If
                 Else
-                    PrimaryCell.Counts.Filtered = PrimaryCell.Counts.Filtered + 1 'keep track of filtered observations
+                    PrimaryCell.LikelihoodCounts.Filtered = PrimaryCell.LikelihoodCounts.Filtered + 1 'keep track of filtered observations
                 End If
             Next Page
 
@@ -155,18 +155,18 @@ Namespace Reporting
 
             ' With only one response level seen, a level 0 is appended and made the reference so
             ' the response still has two levels.
-            If PrimaryCell.Cat.Cat(0).NumC < 2 Then
-                ReDim Preserve PrimaryCell.Cat.Cat(0).C(2)
-                PrimaryCell.Cat.Cat(0).NumC = 2
-                PrimaryCell.Cat.Cat(0).C(2) = 0
-                PrimaryCell.Cat.Vars(PrimaryCell.yVar).Ref = 0
-                PrimaryCell.Cat.Vars(PrimaryCell.yVar).RefFlag = 1
+            If PrimaryCell.Model.Cat(0).NumC < 2 Then
+                ReDim Preserve PrimaryCell.Model.Cat(0).C(2)
+                PrimaryCell.Model.Cat(0).NumC = 2
+                PrimaryCell.Model.Cat(0).C(2) = 0
+                PrimaryCell.Model.Vars(PrimaryCell.yVar).Ref = 0
+                PrimaryCell.Model.Vars(PrimaryCell.yVar).RefFlag = 1
             End If
 
             'Find number of event categories
-            PrimaryCell.NCats = PrimaryCell.Cat.Cat(0).NumC
+            PrimaryCell.NCats = PrimaryCell.Model.Cat(0).NumC
 
-            If PrimaryCell.Cat.Cat(0).NumC < 2 Then
+            If PrimaryCell.Model.Cat(0).NumC < 2 Then
                 PrimaryCell.FormError = StringTable.ReadString(1193063)
                 Exit Sub
             End If
@@ -175,15 +175,15 @@ Namespace Reporting
             For [Step] = 1 To PrimaryCell.NumXVars
                 ' Equal minimum and maximum means the predictor is constant over the kept rows.
                 If YValues([Step]) = XValues([Step]) Then
-                    PrimaryCell.FormError = StringTable.ReadString(1193132) & PrimaryCell.Cat.VLab([Step]) & StringTable.ReadString(1193209)
+                    PrimaryCell.FormError = StringTable.ReadString(1193132) & PrimaryCell.Model.VLab([Step]) & StringTable.ReadString(1193209)
                     Exit Sub
                 End If
             Next [Step]
 
             'Check for at least 2 values per categorical variables (0 = Response)
             For [Step] = 0 To PrimaryCell.NumXCats
-                If PrimaryCell.Cat.Cat([Step]).NumC < 2 Then
-                    PrimaryCell.FormError = StringTable.ReadString(149670) & PrimaryCell.Cat.VLab([Step] + PrimaryCell.NumXVars) & StringTable.ReadString(1193234)
+                If PrimaryCell.Model.Cat([Step]).NumC < 2 Then
+                    PrimaryCell.FormError = StringTable.ReadString(149670) & PrimaryCell.Model.VLab([Step] + PrimaryCell.NumXVars) & StringTable.ReadString(1193234)
                     Exit Sub
                 End If
             Next [Step]
@@ -196,8 +196,8 @@ Namespace Reporting
                     Version = [Step] + PrimaryCell.NumXVars
                 End If
                 ' Levels are put in sorted order, and the count is recorded on the variable.
-                CellClassifier.ReorderIndices(PrimaryCell.Cat.Cat([Step]).NumC, PrimaryCell.Cat.Cat([Step]).C, PrimaryCell.Cat.Cat([Step]).CI, PrimaryCell.Cat.Cat([Step]).CIS, PrimaryCell.Cat.Vars(Version).Var)
-                PrimaryCell.Cat.Vars(Version).NumLevels = PrimaryCell.Cat.Cat([Step]).NumC
+                CellClassifier.ReorderIndices(PrimaryCell.Model.Cat([Step]).NumC, PrimaryCell.Model.Cat([Step]).C, PrimaryCell.Model.Cat([Step]).CI, PrimaryCell.Model.Cat([Step]).CIS, PrimaryCell.Model.Vars(Version).Var)
+                PrimaryCell.Model.Vars(Version).NumLevels = PrimaryCell.Model.Cat([Step]).NumC
             Next [Step]
 
             'Random multipliers used to build a score for each observation
@@ -209,7 +209,7 @@ Namespace Reporting
             ReDim Keys(PrimaryCell.NObs)
             ReDim Weights(PrimaryCell.NObs)
             MeanValue = PrimaryCell.NObs * 100
-            VarianceValue = PrimaryCell.Cat.Cat(0).NumC * MeanValue + MeanValue
+            VarianceValue = PrimaryCell.Model.Cat(0).NumC * MeanValue + MeanValue
 
             ' Each row gets a score built only from its predictors: every row with a response
             ' starts at MeanValue, so rows tie exactly when their predictor values match, whatever
@@ -225,13 +225,13 @@ Namespace Reporting
                             If [Step] > 0 Then
                                 ' CIS maps the first-seen level index to its sorted position, so
                                 ' this has to run after ReorderIndices.
-                                .CI([Step]) = PrimaryCell.Cat.Cat([Step]).CIS(.CI([Step]))
+                                .CI([Step]) = PrimaryCell.Model.Cat([Step]).CIS(.CI([Step]))
                                 ' Level indexes are scaled to 0..1 before the random multiplier,
                                 ' so level 3 of 5 adds 0.5 times its multiplier.
-                                StdDeviation = (.CI([Step]) - 1.0) / (PrimaryCell.Cat.Cat([Step]).NumC - 1.0) * Curve(PrimaryCell.NumXVars + [Step])
+                                StdDeviation = (.CI([Step]) - 1.0) / (PrimaryCell.Model.Cat([Step]).NumC - 1.0) * Curve(PrimaryCell.NumXVars + [Step])
                                 Weights(Capacity) = Weights(Capacity) + StdDeviation
                             Else
-                                .CI(0) = PrimaryCell.Cat.Cat(0).CIS(.CI(0))
+                                .CI(0) = PrimaryCell.Model.Cat(0).CIS(.CI(0))
                                 Weights(Capacity) = MeanValue
                             End If
                         Next [Step]
@@ -362,24 +362,24 @@ Namespace Reporting
             Erase Observations
             ReDim Preserve ObservedValues(Page)
 
-            Call ModelBuilder2.LoadCategories(0, PrimaryCell.NumXVars, PrimaryCell.NumXCats, PrimaryCell.yVar, CategoryType, PrimaryCell.Cat)
-            If Len(PrimaryCell.Cat.FormError) > 0 Then
-                PrimaryCell.FormError = PrimaryCell.Cat.FormError
+            Call ModelBuilder2.LoadCategories(0, PrimaryCell.NumXVars, PrimaryCell.NumXCats, PrimaryCell.yVar, CategoryType, PrimaryCell.Model)
+            If Len(PrimaryCell.Model.FormError) > 0 Then
+                PrimaryCell.FormError = PrimaryCell.Model.FormError
                 Exit Sub
             End If
 
-            Call ModelFitting.BuildTermsAndDesign(PrimaryCell.Cat)
-            If Len(PrimaryCell.Cat.FormError) > 0 Then
-                PrimaryCell.FormError = PrimaryCell.Cat.FormError
+            Call ModelFitting.BuildTermsAndDesign(PrimaryCell.Model)
+            If Len(PrimaryCell.Model.FormError) > 0 Then
+                PrimaryCell.FormError = PrimaryCell.Model.FormError
                 Exit Sub
             End If
 
-            Call ModelBuilder2.BuildContrastMatrices(PrimaryCell.NumXVars, PrimaryCell.NumXCats, PrimaryCell.Cat)
+            Call ModelBuilder2.BuildContrastMatrices(PrimaryCell.NumXVars, PrimaryCell.NumXCats, PrimaryCell.Model)
             Call ModelFitting.ComputeDesignRows(PrimaryCell, ObservedValues)
             If Len(PrimaryCell.FormError) > 0 Then Exit Sub
 
             ' Every design column starts active, with IXD as the identity map.
-            _subModel.NumActiveXs = PrimaryCell.Cat.NumXs
+            _subModel.NumActiveXs = PrimaryCell.Model.NumXs
             ReDim _subModel.IXD(_subModel.NumActiveXs)
             For [Step] = 1 To _subModel.NumActiveXs
                 _subModel.IXD([Step]) = [Step]
@@ -387,9 +387,9 @@ Namespace Reporting
 
             ' These are indexed by original row number, so filtered rows and rows missing a
             ' predictor keep group 0.
-            ReDim PrimaryCell.ObsGroup(PrimaryCell.Counts.Total)
-            ReDim PrimaryCell.ObsWeight(PrimaryCell.Counts.Total)
-            ReDim PrimaryCell.ObsValid(PrimaryCell.Counts.Total)
+            ReDim PrimaryCell.ObsGroup(PrimaryCell.LikelihoodCounts.Total)
+            ReDim PrimaryCell.ObsWeight(PrimaryCell.LikelihoodCounts.Total)
+            ReDim PrimaryCell.ObsValid(PrimaryCell.LikelihoodCounts.Total)
             For Capacity = 1 To PrimaryCell.NObs
                 With ObservedValues(Capacity)
                     For Page = 1 To .Nrows

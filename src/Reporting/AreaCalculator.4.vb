@@ -9,7 +9,7 @@ Partial Friend NotInheritable Class AreaCalculator
 
         Dim jjj As Integer
         jjj = 0
-        ModelBuilder2.BuildDesignLabels(jjj, PrimaryCell.NumRows, PrimaryCell.Quantity, PrimaryCell.ReportData)
+        ModelBuilder2.BuildDesignLabels(jjj, PrimaryCell.NumRows, PrimaryCell.Quantity, PrimaryCell.Model)
         If PrimaryCell.SearchMethod = 0 Then
             '    The null model is evaluated next.
             _subModel.SavePred = 1
@@ -39,15 +39,15 @@ Partial Friend NotInheritable Class AreaCalculator
             If Turn Then
                 ' When there is an intercept it is term 1, so starting at 1 + Intercept means the
                 ' intercept is never dropped.
-                For Handle = 1 + PrimaryCell.ReportData.Intercept To PrimaryCell.ReportData.NumTerms
+                For Handle = 1 + PrimaryCell.Model.Intercept To PrimaryCell.Model.NumTerms
                     ChartHelpers.PollForCancel()
                     SecondarySubModel = _subModel.Clone()
                     ' IXD is sized for every column. Version counts only the kept columns, so
                     ' NumActiveXs is NumXs minus the columns of term Handle.
-                    ReDim SecondarySubModel.IXD(PrimaryCell.ReportData.NumXs)
+                    ReDim SecondarySubModel.IXD(PrimaryCell.Model.NumXs)
                     Version = 0
-                    For [Step] = 1 To PrimaryCell.ReportData.NumXs
-                        If Not PrimaryCell.ReportData.df([Step]).Term = Handle Then
+                    For [Step] = 1 To PrimaryCell.Model.NumXs
+                        If Not PrimaryCell.Model.df([Step]).Term = Handle Then
                             Version = Version + 1
                             SecondarySubModel.IXD(Version) = [Step]
                         End If
@@ -56,21 +56,21 @@ Partial Friend NotInheritable Class AreaCalculator
                     SecondarySubModel.SavePred = 0
                     SecondarySubModel.SaveHessian = 0
                     SecondarySubModel.SaveBeta = 0
-                    SecondarySubModel.Model = StringTable.ReadString(1193497) & PrimaryCell.ReportData.Terms(Handle).Name
+                    SecondarySubModel.Model = StringTable.ReadString(1193497) & PrimaryCell.Model.Terms(Handle).Name
                     ModelFitting.FitConditionalLogistic(ObservedValues, PrimaryCell, SecondarySubModel, Panel)
                     ' Only the log-likelihood of each reduced fit is kept.
-                    PrimaryCell.ReportData.Terms(Handle).LogLike = SecondarySubModel.LogLike
+                    PrimaryCell.Model.Terms(Handle).LogLike = SecondarySubModel.LogLike
                 Next Handle
             End If
-            ReDim PrimaryCell.ActiveTerms(PrimaryCell.ReportData.NumXs)
-            For [Step] = 1 To PrimaryCell.ReportData.NumXs
+            ReDim PrimaryCell.ActiveTerms(PrimaryCell.Model.NumXs)
+            For [Step] = 1 To PrimaryCell.Model.NumXs
                 PrimaryCell.ActiveTerms([Step]) = 1
             Next [Step]
             '    Fit step-up models, in a manner similar to forward regression.
         Else
-            ReDim PrimaryCell.ActiveTerms(PrimaryCell.ReportData.NumTerms)
+            ReDim PrimaryCell.ActiveTerms(PrimaryCell.Model.NumTerms)
                 ' A term count larger than the number of terms is capped.
-                If PrimaryCell.MaxTerms > PrimaryCell.ReportData.NumTerms Then PrimaryCell.MaxTerms = PrimaryCell.ReportData.NumTerms
+                If PrimaryCell.MaxTerms > PrimaryCell.Model.NumTerms Then PrimaryCell.MaxTerms = PrimaryCell.Model.NumTerms
                 ' Attempt is the capacity of PoissonDetails and Mode is the number of rows used.
                 ' Capacity grows by 50 whenever Mode passes it.
                 Attempt = 100
@@ -82,7 +82,7 @@ Partial Friend NotInheritable Class AreaCalculator
                 SecondarySubModel.SaveHessian = 0
                 SecondarySubModel.SaveBeta = 0
                 ' The intercept is term 1. It starts active and counts as the first summary step.
-                If PrimaryCell.ReportData.Intercept = 1 Then
+                If PrimaryCell.Model.Intercept = 1 Then
                     PoissonSummaries(1).NumTerms = 1
                     PoissonSummaries(1).NumXs = 1
                     PrimaryCell.ActiveTerms(1) = 1
@@ -91,12 +91,12 @@ Partial Friend NotInheritable Class AreaCalculator
                 ' not reset between steps, so a term is added only if it beats the best
                 ' log-likelihood found so far.
                 LowerBound = -1.7E+308
-                For Severity = 1 + PrimaryCell.ReportData.Intercept To PrimaryCell.MaxTerms
+                For Severity = 1 + PrimaryCell.Model.Intercept To PrimaryCell.MaxTerms
                     RowCount = 0
-                    ModelFitting.BuildActiveDfIndex(PrimaryCell.ReportData, SecondarySubModel.IXD, PrimaryCell.ActiveTerms, Column)
+                    ModelFitting.BuildActiveDfIndex(PrimaryCell.Model, SecondarySubModel.IXD, PrimaryCell.ActiveTerms, Column)
                     Section = 0
-                    For Handle = 1 + PrimaryCell.ReportData.Intercept To PrimaryCell.ReportData.NumTerms
-                        If ModelFitting.IsTermSubsetActive(Handle, PrimaryCell.HierarchyMode, PrimaryCell.ReportData, PrimaryCell.ActiveTerms) = 1 Then
+                    For Handle = 1 + PrimaryCell.Model.Intercept To PrimaryCell.Model.NumTerms
+                        If ModelFitting.IsTermSubsetActive(Handle, PrimaryCell.HierarchyMode, PrimaryCell.Model, PrimaryCell.ActiveTerms) = 1 Then
                             Version = Column
                             ' Zero the columns the previous candidate appended, so no stale column
                             ' indices stay in IXD.
@@ -107,14 +107,14 @@ Partial Friend NotInheritable Class AreaCalculator
                                 Next Columns
                             End If
                             Version = Column
-                            Section = PrimaryCell.ReportData.Terms(Handle).NumDF
+                            Section = PrimaryCell.Model.Terms(Handle).NumDF
                             For Columns = 1 To Section
                                 Version = Version + 1
-                                SecondarySubModel.IXD(Version) = PrimaryCell.ReportData.Terms(Handle).df(Columns)
+                                SecondarySubModel.IXD(Version) = PrimaryCell.Model.Terms(Handle).df(Columns)
                             Next Columns
                             SecondarySubModel.NumActiveXs = Version
                             ModelFitting.FitConditionalLogistic(ObservedValues, PrimaryCell, SecondarySubModel, Panel)
-                            If PrimaryCell.ReportData.Intercept = 1 Then
+                            If PrimaryCell.Model.Intercept = 1 Then
                                 ' The intercept-only row is written once, on the first eligible
                                 ' candidate. It uses LogLikeNull without a separate fit.
                                 If Mode = 0 Then
@@ -161,20 +161,20 @@ Partial Friend NotInheritable Class AreaCalculator
                     SecondarySubModel = TertiarySubModel.Clone()
                     ' Swaps are tried only with SearchMethod 2, and only once the model has more
                     ' than one non-intercept column.
-                    If SecondarySubModel.NumActiveXs > PrimaryCell.ReportData.Intercept + 1 And PrimaryCell.SearchMethod = 2 Then
+                    If SecondarySubModel.NumActiveXs > PrimaryCell.Model.Intercept + 1 And PrimaryCell.SearchMethod = 2 Then
                         Do
                             Tick = 0
-                            For Code = 1 + PrimaryCell.ReportData.Intercept To PrimaryCell.ReportData.NumTerms
-                                If ModelFitting.CanAddTerm(Code, PrimaryCell.HierarchyMode, PrimaryCell.ReportData, PrimaryCell.ActiveTerms) = 1 Then
+                            For Code = 1 + PrimaryCell.Model.Intercept To PrimaryCell.Model.NumTerms
+                                If ModelFitting.CanAddTerm(Code, PrimaryCell.HierarchyMode, PrimaryCell.Model, PrimaryCell.ActiveTerms) = 1 Then
                                     Halt = 0
                                     ' Code is switched off for a trial. Every other eligible term
                                     ' is tried in its place, and the first one that beats
                                     ' LowerBound is kept.
                                     PrimaryCell.ActiveTerms(Code) = 0
-                                    For Iterations = 1 + PrimaryCell.ReportData.Intercept To PrimaryCell.ReportData.NumTerms
-                                        If ModelFitting.IsTermSubsetActive(Iterations, PrimaryCell.HierarchyMode, PrimaryCell.ReportData, PrimaryCell.ActiveTerms) = 1 And Not Iterations = Code Then
+                                    For Iterations = 1 + PrimaryCell.Model.Intercept To PrimaryCell.Model.NumTerms
+                                        If ModelFitting.IsTermSubsetActive(Iterations, PrimaryCell.HierarchyMode, PrimaryCell.Model, PrimaryCell.ActiveTerms) = 1 And Not Iterations = Code Then
                                             PrimaryCell.ActiveTerms(Iterations) = 1
-                                            ModelFitting.BuildActiveDfIndex(PrimaryCell.ReportData, SecondarySubModel.IXD, PrimaryCell.ActiveTerms, Column)
+                                            ModelFitting.BuildActiveDfIndex(PrimaryCell.Model, SecondarySubModel.IXD, PrimaryCell.ActiveTerms, Column)
                                             SecondarySubModel.NumActiveXs = Column
                                             ModelFitting.FitConditionalLogistic(ObservedValues, PrimaryCell, SecondarySubModel, Panel)
                                             ' An accepted swap raises LowerBound strictly, so the

@@ -47,11 +47,11 @@ Namespace Reporting
                     AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1200091), 0, ElementKind)
                 Case 8
                     ' Only this title adds the extra suffix, and only when Slot is not 1.
-                    AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1200124) & PrimaryCell.ReportData.VLab(PrimaryCell.ResponseIndex) & StringTable.ReadString(566560) & PrimaryCell.ReportData.Cat(0).C(Flags) & If(Slot = 1, "", StringTable.ReadString(295487)), 0, ElementKind)
+                    AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1200124) & PrimaryCell.Model.VLab(PrimaryCell.ResponseIndex) & StringTable.ReadString(566560) & PrimaryCell.Model.Cat(0).C(Flags) & If(Slot = 1, "", StringTable.ReadString(295487)), 0, ElementKind)
                 Case 9
-                    AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1200163) & PrimaryCell.ReportData.VLab(PrimaryCell.ResponseIndex) & StringTable.ReadString(566560) & PrimaryCell.ReportData.Cat(0).C(Flags), 0, ElementKind)
+                    AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1200163) & PrimaryCell.Model.VLab(PrimaryCell.ResponseIndex) & StringTable.ReadString(566560) & PrimaryCell.Model.Cat(0).C(Flags), 0, ElementKind)
                 Case 10
-                    AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1200230) & PrimaryCell.ReportData.VLab(PrimaryCell.ResponseIndex) & StringTable.ReadString(566560) & PrimaryCell.ReportData.Cat(0).C(Flags), 0, ElementKind)
+                    AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1200230) & PrimaryCell.Model.VLab(PrimaryCell.ResponseIndex) & StringTable.ReadString(566560) & PrimaryCell.Model.Cat(0).C(Flags), 0, ElementKind)
                 Case 14
                     AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1200295), 0, ElementKind)
                 Case 15
@@ -78,8 +78,8 @@ Namespace Reporting
                     ' Each call writes one heading row, one cell per argument pair. The rows go
                     ' out in this order, top to bottom, so swapping the calls reorders the header.
                     AutoReportModule.Invoke("", 0, "", 0, "", 0, StringTable.ReadString(869781), 0, Snapshot(1), 0, Snapshot(2), 0, ElementKind)
-                    AutoReportModule.Invoke("", 0, StringTable.ReadString(830486), 0, StringTable.ReadString(869781), 0, PrimaryCell.ReportData.VLab(PrimaryCell.ResponseIndex), 0, Snapshot(3), 0, Snapshot(3), 0, ElementKind)
-                    AutoReportModule.Invoke(StringTable.ReadString(525881), 0, PrimaryCell.ReportData.VLab(PrimaryCell.ResponseIndex), 0, PrimaryCell.ReportData.VLab(PrimaryCell.ResponseIndex), 0, StringTable.ReadString(305858), 0, Snapshot(4), 0, Snapshot(4), 0, ElementKind)
+                    AutoReportModule.Invoke("", 0, StringTable.ReadString(830486), 0, StringTable.ReadString(869781), 0, PrimaryCell.Model.VLab(PrimaryCell.ResponseIndex), 0, Snapshot(3), 0, Snapshot(3), 0, ElementKind)
+                    AutoReportModule.Invoke(StringTable.ReadString(525881), 0, PrimaryCell.Model.VLab(PrimaryCell.ResponseIndex), 0, PrimaryCell.Model.VLab(PrimaryCell.ResponseIndex), 0, StringTable.ReadString(305858), 0, Snapshot(4), 0, Snapshot(4), 0, ElementKind)
 
                 Case 4, 5, 6, 14, 15, 16
                     AutoReportModule.ApplyRulerJustifications(Rulers(9), ElementKind)
@@ -92,7 +92,7 @@ Namespace Reporting
                     ReDim Results(7)
                     Results(1) = StringTable.ReadString(525881)
                     Snapshot(2) = StringTable.ReadString(830486)
-                    Results(2) = PrimaryCell.ReportData.VLab(PrimaryCell.ResponseIndex)
+                    Results(2) = PrimaryCell.Model.VLab(PrimaryCell.ResponseIndex)
                     ' Starting at 2 makes the first loop value land in column 3, because columns 1
                     ' and 2 hold the row labels. The arrays end at index 7, so Depth To Iteration
                     ' may span at most five values before IndexOutOfRangeException. If it spans
@@ -113,7 +113,7 @@ Namespace Reporting
                         End If
                         ' Each loop column is headed by the category label that ColumnCount
                         ' selects.
-                        Results(SampleSize) = PrimaryCell.ReportData.Cat(0).C(ColumnCount)
+                        Results(SampleSize) = PrimaryCell.Model.Cat(0).C(ColumnCount)
                     Next
                     AutoReportModule.Invoke(Extras(1), 0, Extras(2), 0, Extras(3), 0, Extras(4), 0, Extras(5), 0, Extras(6), 0, Extras(7), 0, ElementKind)
                     AutoReportModule.Invoke(Arguments(1), 0, Arguments(2), 0, Arguments(3), 0, Arguments(4), 0, Arguments(5), 0, Arguments(6), 0, Arguments(7), 0, ElementKind)
@@ -130,7 +130,7 @@ Namespace Reporting
                     ' written.
                     Results(1) = StringTable.ReadString(525881)
                     Snapshot(2) = StringTable.ReadString(830486)
-                    Results(2) = PrimaryCell.ReportData.VLab(PrimaryCell.ResponseIndex)
+                    Results(2) = PrimaryCell.Model.VLab(PrimaryCell.ResponseIndex)
                     Snapshot(3) = StringTable.ReadString(828940)
                     Results(3) = StringTable.ReadString(58383)
                     Snapshot(5) = StringTable.ReadString(979461)
@@ -148,7 +148,7 @@ Namespace Reporting
                     ReDim Results(8)
                     Results(1) = StringTable.ReadString(525881)
                     Snapshot(2) = StringTable.ReadString(830486)
-                    Results(2) = PrimaryCell.ReportData.VLab(PrimaryCell.ResponseIndex)
+                    Results(2) = PrimaryCell.Model.VLab(PrimaryCell.ResponseIndex)
                     ' Starting at 1 and stepping by 2 puts names in columns 3, 5 and 7, leaving 4,
                     ' 6 and 8 blank for each one's paired column. With Tally = 1 and Kind = 3 the
                     ' indexes are 3, 5 and 7. A fourth pass would reach index 9 and throw
@@ -162,10 +162,10 @@ Namespace Reporting
                         ' Labels of up to ten characters are used as they stand. Longer ones are
                         ' replaced by a short prefix plus the position relative to Intercept. For
                         ' example, IXD = 4 with Intercept = 1 gives the prefix followed by "3".
-                        If Len(PrimaryCell.ReportData.df(_subModel.IXD(ColumnCount)).Label) <= 10 Then
-                            Results(SampleSize) = PrimaryCell.ReportData.df(_subModel.IXD(ColumnCount)).Label
+                        If Len(PrimaryCell.Model.df(_subModel.IXD(ColumnCount)).Label) <= 10 Then
+                            Results(SampleSize) = PrimaryCell.Model.df(_subModel.IXD(ColumnCount)).Label
                         Else
-                            Results(SampleSize) = StringTable.ReadString(2942) & CStr(_subModel.IXD(ColumnCount) - PrimaryCell.ReportData.Intercept)
+                            Results(SampleSize) = StringTable.ReadString(2942) & CStr(_subModel.IXD(ColumnCount) - PrimaryCell.Model.Intercept)
                         End If
                     Next
                     AutoReportModule.Invoke(Snapshot(1), 0, Snapshot(2), 0, Snapshot(3), 0, Snapshot(4), 0, Snapshot(5), 0, Snapshot(6), 0, Snapshot(7), 0, Snapshot(8), 0, ElementKind)
@@ -178,7 +178,7 @@ Namespace Reporting
                     ReDim Results(8)
                     Results(1) = StringTable.ReadString(525881)
                     Snapshot(2) = StringTable.ReadString(830486)
-                    Results(2) = PrimaryCell.ReportData.VLab(PrimaryCell.ResponseIndex)
+                    Results(2) = PrimaryCell.Model.VLab(PrimaryCell.ResponseIndex)
                     Snapshot(3) = StringTable.ReadString(888628)
                     Results(3) = StringTable.ReadString(888635)
                     Arguments(5) = StringTable.ReadString(1194302)
@@ -198,7 +198,7 @@ Namespace Reporting
                     ReDim Results(8)
                     Results(1) = StringTable.ReadString(525881)
                     Snapshot(2) = StringTable.ReadString(830486)
-                    Results(2) = PrimaryCell.ReportData.VLab(PrimaryCell.ResponseIndex)
+                    Results(2) = PrimaryCell.Model.VLab(PrimaryCell.ResponseIndex)
                     Snapshot(3) = StringTable.ReadString(888628)
                     Results(3) = StringTable.ReadString(888635)
                     Arguments(5) = StringTable.ReadString(979461)

@@ -76,7 +76,7 @@ Partial Friend NotInheritable Class AreaCalculator
 				Gap = 0
 				With ObservedValues(Capacity)
 					If .CI(0) > 0 Then
-						_rowValues(2) = PrimaryCell.ReportData.Cat(0).C(.CI(0))
+						_rowValues(2) = PrimaryCell.Model.Cat(0).C(.CI(0))
 						If .CI(0) <> .PredGroup Then
 							_rowValues(1) = _rowValues(1) & StringTable.ReadString(195739)
 							Gap = 1
@@ -86,7 +86,7 @@ Partial Friend NotInheritable Class AreaCalculator
 						Select Case PrimaryCell.ReportType
 						Case 1 To 3
 							'Predictors Y values
-							_rowValues(3) = PrimaryCell.ReportData.Cat(0).C(.PredGroup)
+							_rowValues(3) = PrimaryCell.Model.Cat(0).C(.PredGroup)
 							_rowValues(4) = ListSamples.FormatNumberValue(.Pred(.PredGroup).Value, UnitName)
 							If PrimaryCell.CategoryCount = 2 Then
 								_rowValues(5) = ListSamples.FormatNumberValue(.Pred(.PredGroup).Lower, UnitName)

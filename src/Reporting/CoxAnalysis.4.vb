@@ -16,25 +16,25 @@ Namespace Reporting
             If Dataset.ForAccept = 0 Then
 
                 ' Here XWasUsed is indexed by X column, not by term, and starts all zero.
-                ReDim Dataset.XWasUsed(Dataset.Data.NumXs)
+                ReDim Dataset.XWasUsed(Dataset.ModelKind.NumXs)
 
-                CurrentModel.NumActiveXs = Dataset.Data.NumXs
+                CurrentModel.NumActiveXs = Dataset.ModelKind.NumXs
 
                 If SearchEnabled <> 0 Then
 
-                    For WorkingTermNum = 1 To Dataset.Data.NumTerms
+                    For WorkingTermNum = 1 To Dataset.ModelKind.NumTerms
 
                         ChartHelpers.PollForCancel()
 
                         'Perform a regression.
                         TrialModel = CurrentModel.Clone
                         'Now, store the XDNum in the working Data.
-                        ReDim TrialModel.XDNum(Dataset.Data.NumXs)
+                        ReDim TrialModel.XDNum(Dataset.ModelKind.NumXs)
                         ' Lists every X column except those of WorkingTermNum, packed from slot 1,
                         ' so the fit drops exactly one term.
                         NumNewXs = 0
-                        For J1 = 1 To Dataset.Data.NumXs
-                            If Dataset.Data.df(J1).Term <> WorkingTermNum Then
+                        For J1 = 1 To Dataset.ModelKind.NumXs
+                            If Dataset.ModelKind.df(J1).Term <> WorkingTermNum Then
                                 NumNewXs += 1
                                 TrialModel.XDNum(NumNewXs) = J1
                             End If
@@ -45,7 +45,7 @@ Namespace Reporting
 
                         ' Stores the log-likelihood without this term; comparing it with
                         ' LogLikeFull gives the term's contribution.
-                        Dataset.Data.Terms(WorkingTermNum).LogLike = TrialModel.LogLike
+                        Dataset.ModelKind.Terms(WorkingTermNum).LogLike = TrialModel.LogLike
 
                     Next WorkingTermNum
                 End If
@@ -73,18 +73,18 @@ Namespace Reporting
                 If Len(Dataset.LookupForAccept) > 0 Then Return
 
                 Dataset.Iterations = CurrentModel.Iterations
-                ReDim Dataset.XWasUsed(Dataset.Data.NumXs)
-                For i = 1 To Dataset.Data.NumXs
+                ReDim Dataset.XWasUsed(Dataset.ModelKind.NumXs)
+                For i = 1 To Dataset.ModelKind.NumXs
                     Dataset.XWasUsed(i) = 1
                 Next i
 
             Else
 
                 ' In the search XWasUsed is indexed by term, not by X column.
-                ReDim Dataset.XWasUsed(Dataset.Data.NumTerms)
+                ReDim Dataset.XWasUsed(Dataset.ModelKind.NumTerms)
 
                 'Simultaneously keep track of the best model of each size.
-                If Dataset.StepHistoryMaxSize > Dataset.Data.NumTerms Then Dataset.StepHistoryMaxSize = Dataset.Data.NumTerms
+                If Dataset.StepHistoryMaxSize > Dataset.ModelKind.NumTerms Then Dataset.StepHistoryMaxSize = Dataset.ModelKind.NumTerms
 
                 ' PoissonDetails grows by 50 whenever StepIndex passes DetailCapacity.
                 DetailCapacity = 100
@@ -101,13 +101,13 @@ Namespace Reporting
                 For StepNumber = 1 To Dataset.StepHistoryMaxSize
 
                     BestTermIndex = 0
-                    Call ModelFitting.BuildActiveDfIndex(Dataset.Data, TrialModel.XDNum, Dataset.XWasUsed, ActiveXCount)
+                    Call ModelFitting.BuildActiveDfIndex(Dataset.ModelKind, TrialModel.XDNum, Dataset.XWasUsed, ActiveXCount)
                     LevelCount = 0
 
                     'First, Enter a Term
-                    For j = 1 To Dataset.Data.NumTerms
+                    For j = 1 To Dataset.ModelKind.NumTerms
 
-                        If ModelFitting.IsTermSubsetActive(j, Dataset.HierarchyOption, Dataset.Data, Dataset.XWasUsed) = 1 Then
+                        If ModelFitting.IsTermSubsetActive(j, Dataset.HierarchyOption, Dataset.ModelKind, Dataset.XWasUsed) = 1 Then
 
                             ' Clears the columns the previous candidate term wrote after the
                             ' active ones before this term's columns are appended.
@@ -119,10 +119,10 @@ Namespace Reporting
                                 Next InnerLoopIndex
                             End If
                             J1 = ActiveXCount
-                            LevelCount = Dataset.Data.Terms(j).NumDF
+                            LevelCount = Dataset.ModelKind.Terms(j).NumDF
                             For InnerLoopIndex = 1 To LevelCount
                                 J1 += 1
-                                TrialModel.XDNum(J1) = Dataset.Data.Terms(j).df(InnerLoopIndex)
+                                TrialModel.XDNum(J1) = Dataset.ModelKind.Terms(j).df(InnerLoopIndex)
                             Next InnerLoopIndex
                             TrialModel.NumActiveXs = J1
 
@@ -205,17 +205,17 @@ Namespace Reporting
                     If TrialModel.NumActiveXs > 1 And Dataset.ForAccept = 2 And BestTermIndex <> TargetTermIndex Then
                         Do
                             RetryFlag = 0
-                            For OuterTerm = 1 To Dataset.Data.NumTerms
-                                If ModelFitting.CanAddTerm(OuterTerm, Dataset.HierarchyOption, Dataset.Data, Dataset.XWasUsed) = 1 And OuterTerm <> TargetTermIndex Then
+                            For OuterTerm = 1 To Dataset.ModelKind.NumTerms
+                                If ModelFitting.CanAddTerm(OuterTerm, Dataset.HierarchyOption, Dataset.ModelKind, Dataset.XWasUsed) = 1 And OuterTerm <> TargetTermIndex Then
                                     LastRemovedVar = 0
                                     ' Takes OuterTerm out temporarily and tries putting each other
                                     ' eligible term in its place.
                                     Dataset.XWasUsed(OuterTerm) = 0
-                                    For InnerTerm = 1 To Dataset.Data.NumTerms
-                                        If ModelFitting.IsTermSubsetActive(InnerTerm, Dataset.HierarchyOption, Dataset.Data, Dataset.XWasUsed) = 1 And InnerTerm <> OuterTerm And InnerTerm <> TargetTermIndex Then
+                                    For InnerTerm = 1 To Dataset.ModelKind.NumTerms
+                                        If ModelFitting.IsTermSubsetActive(InnerTerm, Dataset.HierarchyOption, Dataset.ModelKind, Dataset.XWasUsed) = 1 And InnerTerm <> OuterTerm And InnerTerm <> TargetTermIndex Then
                                             Dataset.XWasUsed(InnerTerm) = 1
 
-                                            Call ModelFitting.BuildActiveDfIndex(Dataset.Data, TrialModel.XDNum, Dataset.XWasUsed, ActiveXCount)
+                                            Call ModelFitting.BuildActiveDfIndex(Dataset.ModelKind, TrialModel.XDNum, Dataset.XWasUsed, ActiveXCount)
                                             TrialModel.NumActiveXs = ActiveXCount
 
                                             FitNewtonRaphson(Dataset, TrialModel, Records, Panel)

@@ -77,6 +77,26 @@ Partial Module CoxModels
                 LogLikelihood = value
             End Set
         End Property
+        Public ResponseIndex As Integer
+        Public ConfidenceType As Integer
+        Public ConfLevelText As String
+        Public CategoryCount As Integer
+        Public ResidPRange As Double
+        Public ResidDRange As Double
+        Public HatRange As Double
+        Public DFCRange As Double
+        Public DFCBarRange As Double
+        Public DFDevRange As Double
+        Public DFChi2Range As Double
+        Public ResponseCategories As Double
+        Public ResidPMinMax As Double
+        Public ResidDMinMax As Double
+        Public HatMinMax As Double
+        Public DFBetaMinMax() As Double
+        Public DFCMinMax As Double
+        Public DFCBarMinMax As Double
+        Public DFDevMinMax As Double
+        Public DFChi2MinMax As Double
     End Structure
 
     Partial Structure AnalysisData

@@ -28,13 +28,13 @@ Partial Friend NotInheritable Class CoxReportWriter
         ' The decision column heading carries the Alpha value used in every p < Alpha comparison
         ' below.
         alphaText = StringTable.ReadString(918874) & Format(_parameters.Alpha, "") & StringTable.ReadString(244240)
-        firstLevel = ListSamples.Quote(ProcDataHelpers.FormatValue(_parameters.ModelTables.Cat(1).C(1), _interactions(1)), False)
-        secondLevel = ListSamples.Quote(ProcDataHelpers.FormatValue(_parameters.ModelTables.Cat(1).C(2), _interactions(1)), False)
+        firstLevel = ListSamples.Quote(ProcDataHelpers.FormatValue(_parameters.ModelKind.Cat(1).C(1), _interactions(1)), False)
+        secondLevel = ListSamples.Quote(ProcDataHelpers.FormatValue(_parameters.ModelKind.Cat(1).C(2), _interactions(1)), False)
         ' When the first level of this term is 2, the two levels are named in the opposite order.
-        If _parameters.ModelTables.df(_activeIndex).Lvl(1) = 2 Then
-            comparisonText = StringTable.ReadString(992696) & _parameters.ModelTables.df(_activeIndex).NameVars(1) & StringTable.ReadString(241810) & secondLevel & StringTable.ReadString(992711) & _parameters.ModelTables.df(_activeIndex).NameVars(1) & StringTable.ReadString(241810) & firstLevel & StringTable.ReadString(37224)
+        If _parameters.ModelKind.df(_activeIndex).Lvl(1) = 2 Then
+            comparisonText = StringTable.ReadString(992696) & _parameters.ModelKind.df(_activeIndex).NameVars(1) & StringTable.ReadString(241810) & secondLevel & StringTable.ReadString(992711) & _parameters.ModelKind.df(_activeIndex).NameVars(1) & StringTable.ReadString(241810) & firstLevel & StringTable.ReadString(37224)
         Else
-            comparisonText = StringTable.ReadString(992696) & _parameters.ModelTables.df(_activeIndex).NameVars(1) & StringTable.ReadString(241810) & firstLevel & StringTable.ReadString(992711) & _parameters.ModelTables.df(_activeIndex).NameVars(1) & StringTable.ReadString(241810) & secondLevel & StringTable.ReadString(37224)
+            comparisonText = StringTable.ReadString(992696) & _parameters.ModelKind.df(_activeIndex).NameVars(1) & StringTable.ReadString(241810) & firstLevel & StringTable.ReadString(992711) & _parameters.ModelKind.df(_activeIndex).NameVars(1) & StringTable.ReadString(241810) & secondLevel & StringTable.ReadString(37224)
         End If
 
         Select Case _defaultCount

@@ -10,10 +10,10 @@ Partial Friend NotInheritable Class CoxReportWriter
     ReDim _valueDefaults(_sortOrder)
     ReDim _valueIndexes(_parameters.NumTerms)
     For _activeIndex = 1 To _parameters.NumTerms
-      _valueIndexes(_activeIndex) = _parameters.ModelTables.Vars(_activeIndex).Var.VarNo
+      _valueIndexes(_activeIndex) = _parameters.ModelKind.Vars(_activeIndex).Var.VarNo
     Next
 
-    _parameters.ModelTables.Cat = New LogLinearModels.MLCatType(_parameters.NumCatVars) {}
+    _parameters.ModelKind.Cat = New LogLinearModels.MLCatType(_parameters.NumCatVars) {}
     ReDim _regressionRows(_nodeCount)
     _parameters.RowCount = 0
 
@@ -122,10 +122,10 @@ Partial Friend NotInheritable Class CoxReportWriter
                 ' Categorical terms follow the numeric ones in Vars, so category k is term
                 ' NumNumericVars + k.
                 _axisIndex = _lineWidth + _parameters.NumNumericVars
-                With _parameters.ModelTables.Vars(_axisIndex)
+                With _parameters.ModelKind.Vars(_axisIndex)
                   ' NodeCount.Total and RowCount rise together, so this indexes the same row as
                   ' the enclosing With. CI holds the first-seen category index for now.
-                  ModelFitting.AddUniqueObject(_valueDefaults(.Var.VarNo), .Var.DataType, _parameters.ModelTables.Cat(_lineWidth).NumC, _parameters.ModelTables.Cat(_lineWidth).C, _regressionRows(_parameters.NodeCount.Total).CI(_lineWidth))
+                  ModelFitting.AddUniqueObject(_valueDefaults(.Var.VarNo), .Var.DataType, _parameters.ModelKind.Cat(_lineWidth).NumC, _parameters.ModelKind.Cat(_lineWidth).C, _regressionRows(_parameters.NodeCount.Total).CI(_lineWidth))
                 End With
               Next _lineWidth
             End If
@@ -183,29 +183,29 @@ Partial Friend NotInheritable Class CoxReportWriter
         _symbolIndex = _activeIndex + _parameters.NumNumericVars
         ' Category lists are complete only after the whole pass, so the reordering has to happen
         ' here.
-        CellClassifier.ReorderIndices(_parameters.ModelTables.Cat(_activeIndex).NumC, _parameters.ModelTables.Cat(_activeIndex).C, _parameters.ModelTables.Cat(_activeIndex).CI, _parameters.ModelTables.Cat(_activeIndex).CIS, _parameters.ModelTables.Vars(_symbolIndex).Var)
-        _parameters.ModelTables.Vars(_symbolIndex).NumLevels = _parameters.ModelTables.Cat(_activeIndex).NumC
+        CellClassifier.ReorderIndices(_parameters.ModelKind.Cat(_activeIndex).NumC, _parameters.ModelKind.Cat(_activeIndex).C, _parameters.ModelKind.Cat(_activeIndex).CI, _parameters.ModelKind.Cat(_activeIndex).CIS, _parameters.ModelKind.Vars(_symbolIndex).Var)
+        _parameters.ModelKind.Vars(_symbolIndex).NumLevels = _parameters.ModelKind.Cat(_activeIndex).NumC
       Next _activeIndex
       ' UPDATE DATA CATEGORY VALUES
       For _columnStart = 1 To _parameters.RowCount
         With _regressionRows(_columnStart)
           For _activeIndex = 1 To _parameters.NumCatVars
             ' Replaces each first-seen index with its position in the reordered list.
-            .CI(_activeIndex) = _parameters.ModelTables.Cat(_activeIndex).CIS(.CI(_activeIndex))
+            .CI(_activeIndex) = _parameters.ModelKind.Cat(_activeIndex).CIS(.CI(_activeIndex))
           Next _activeIndex
         End With
       Next _columnStart
       Call ModelBuilder2.LoadCategories(1, _parameters.NumNumericVars, _parameters.NumCatVars, _parameters.CatOptions,
-          _categoryType, _parameters.ModelTables)
+          _categoryType, _parameters.ModelKind)
     End If
-    If Len(_parameters.ModelTables.FormError) > 0 Then _parameters.ErrorMessage = _parameters.ModelTables.FormError : Exit Sub
+    If Len(_parameters.ModelKind.FormError) > 0 Then _parameters.ErrorMessage = _parameters.ModelKind.FormError : Exit Sub
     ' Set up dummy variable labels, etc.
-    Call ModelFitting.BuildTermsAndDesign(_parameters.ModelTables)
-    If Len(_parameters.ModelTables.FormError) > 0 Then _parameters.ErrorMessage = _parameters.ModelTables.FormError : Exit Sub
-    Call ModelBuilder2.BuildContrastMatrices(_parameters.NumNumericVars, _parameters.NumCatVars, _parameters.ModelTables)
-    _parameters.NumXs = _parameters.ModelTables.NumXs
+    Call ModelFitting.BuildTermsAndDesign(_parameters.ModelKind)
+    If Len(_parameters.ModelKind.FormError) > 0 Then _parameters.ErrorMessage = _parameters.ModelKind.FormError : Exit Sub
+    Call ModelBuilder2.BuildContrastMatrices(_parameters.NumNumericVars, _parameters.NumCatVars, _parameters.ModelKind)
+    _parameters.NumXs = _parameters.ModelKind.NumXs
     Call CoxComputation.BuildDesignMatrix(_parameters, _regressionRows)
-    _coxModel.NumActiveXs = _parameters.ModelTables.NumXs
+    _coxModel.NumActiveXs = _parameters.ModelKind.NumXs
     ReDim _coxModel.XDNum(_coxModel.NumActiveXs)
     ' Every design column starts active, with XDNum(i) = i.
     For _activeIndex = 1 To _coxModel.NumActiveXs

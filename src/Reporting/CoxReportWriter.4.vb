@@ -7,27 +7,27 @@ Partial Friend NotInheritable Class CoxReportWriter
         If _parameters.StepwiseDirection = 0 Then
             'Allocate the edited model
 
-            ReDim _parameters.Active(_parameters.ModelTables.NumXs)
-            _coxModel.NumActiveXs = _parameters.ModelTables.NumXs
+            ReDim _parameters.Active(_parameters.ModelKind.NumXs)
+            _coxModel.NumActiveXs = _parameters.ModelKind.NumXs
             If _plotColumns <> 0 Then
                 ' Refit once per term with all of that term's Xs dropped, and keep each reduced
                 ' log-likelihood for per-term comparison against the full fit.
-                For _termIndex = 1 To _parameters.ModelTables.NumTerms
+                For _termIndex = 1 To _parameters.ModelKind.NumTerms
                     ChartHelpers.PollForCancel()
                     _coxNullModel = CType(_coxModel.Clone(), CoxModels.CoxModelType)
                     ' ReDim without Preserve zeroes XDNum, so no X index from an earlier term
                     ' survives past the new count.
-                    ReDim _coxNullModel.XDNum(_parameters.ModelTables.NumXs)
+                    ReDim _coxNullModel.XDNum(_parameters.ModelKind.NumXs)
                     _symbolIndex = 0
-                    For _activeIndex = 1 To _parameters.ModelTables.NumXs
-                        If _parameters.ModelTables.df(_activeIndex).Term <> _termIndex Then
+                    For _activeIndex = 1 To _parameters.ModelKind.NumXs
+                        If _parameters.ModelKind.df(_activeIndex).Term <> _termIndex Then
                             _symbolIndex = _symbolIndex + 1
                             _coxNullModel.XDNum(_symbolIndex) = _activeIndex
                         End If
                     Next _activeIndex
                     _coxNullModel.NumActiveXs = _symbolIndex
                     CoxComputation.FitModel(_parameters, _coxNullModel, _regressionRows, _panel)
-                    _parameters.ModelTables.Terms(_termIndex).LogLike = _coxNullModel.LogLike
+                    _parameters.ModelKind.Terms(_termIndex).LogLike = _coxNullModel.LogLike
                 Next _termIndex
             End If
             CoxComputation.FitModel(_parameters, _coxModel, _regressionRows, _panel)
@@ -53,15 +53,15 @@ Partial Friend NotInheritable Class CoxReportWriter
             If Len(_parameters.ErrorMessages) > 0 Then Exit Sub
 
             ' In this branch Active is indexed by X. The stepwise branch indexes it by term.
-            ReDim _parameters.Active(_parameters.ModelTables.NumXs)
-            For _activeIndex = 1 To _parameters.ModelTables.NumXs
+            ReDim _parameters.Active(_parameters.ModelKind.NumXs)
+            For _activeIndex = 1 To _parameters.ModelKind.NumXs
                 _parameters.Active(_activeIndex) = 1
             Next _activeIndex
         Else
-            ReDim _parameters.Active(_parameters.ModelTables.NumTerms)
+            ReDim _parameters.Active(_parameters.ModelKind.NumTerms)
             ' The search can add at most one term per size, so TopNum cannot exceed the number of
             ' terms.
-            If _parameters.TopNum > _parameters.ModelTables.NumTerms Then _parameters.TopNum = _parameters.ModelTables.NumTerms
+            If _parameters.TopNum > _parameters.ModelKind.NumTerms Then _parameters.TopNum = _parameters.ModelKind.NumTerms
             _repeatCount = 100
             _tickCount = 0
             ' The detail log starts with 100 entries and grows by 50 whenever it fills. Index 0 is
@@ -77,10 +77,10 @@ Partial Friend NotInheritable Class CoxReportWriter
                 _sampleCount = 0
                 ' Slots 1.._fontSize hold the Xs of the already active terms. Each candidate
                 ' writes its Xs after them.
-                ModelFitting.BuildActiveDfIndex(_parameters.ModelTables, _coxNullModel.XDNum, _parameters.Active, _fontSize)
+                ModelFitting.BuildActiveDfIndex(_parameters.ModelKind, _coxNullModel.XDNum, _parameters.Active, _fontSize)
                 _decimalPlaces = 0
-                For _termIndex = 1 To _parameters.ModelTables.NumTerms
-                    If ModelFitting.IsTermSubsetActive(_termIndex, _parameters.Hierarchy, _parameters.ModelTables, _parameters.Active) = 1 Then
+                For _termIndex = 1 To _parameters.ModelKind.NumTerms
+                    If ModelFitting.IsTermSubsetActive(_termIndex, _parameters.Hierarchy, _parameters.ModelKind, _parameters.Active) = 1 Then
                         _symbolIndex = _fontSize
                         ' Zero the previous candidate's slots before writing this one. Terms can
                         ' differ in NumDF.
@@ -91,10 +91,10 @@ Partial Friend NotInheritable Class CoxReportWriter
                             Next _stepCount
                         End If
                         _symbolIndex = _fontSize
-                        _decimalPlaces = _parameters.ModelTables.Terms(_termIndex).NumDF
+                        _decimalPlaces = _parameters.ModelKind.Terms(_termIndex).NumDF
                         For _stepCount = 1 To _decimalPlaces
                             _symbolIndex = _symbolIndex + 1
-                            _coxNullModel.XDNum(_symbolIndex) = _parameters.ModelTables.Terms(_termIndex).df(_stepCount)
+                            _coxNullModel.XDNum(_symbolIndex) = _parameters.ModelKind.Terms(_termIndex).df(_stepCount)
                         Next _stepCount
                         _coxNullModel.NumActiveXs = _symbolIndex
                         CoxComputation.FitModel(_parameters, _coxNullModel, _regressionRows, _panel)
@@ -153,14 +153,14 @@ Partial Friend NotInheritable Class CoxReportWriter
                 If _coxNullModel.NumActiveXs > 1 And _parameters.StepwiseDirection = 2 Then
                     Do
                         _plotRows = 0
-                        For _plotCount = 1 To _parameters.ModelTables.NumTerms
-                            If ModelFitting.CanAddTerm(_plotCount, _parameters.Hierarchy, _parameters.ModelTables, _parameters.Active) = 1 Then
+                        For _plotCount = 1 To _parameters.ModelKind.NumTerms
+                            If ModelFitting.CanAddTerm(_plotCount, _parameters.Hierarchy, _parameters.ModelKind, _parameters.Active) = 1 Then
                                 _pageNumber = 0
                                 _parameters.Active(_plotCount) = 0
-                                For _bandCount = 1 To _parameters.ModelTables.NumTerms
-                                    If ModelFitting.IsTermSubsetActive(_bandCount, _parameters.Hierarchy, _parameters.ModelTables, _parameters.Active) = 1 And _bandCount <> _plotCount Then
+                                For _bandCount = 1 To _parameters.ModelKind.NumTerms
+                                    If ModelFitting.IsTermSubsetActive(_bandCount, _parameters.Hierarchy, _parameters.ModelKind, _parameters.Active) = 1 And _bandCount <> _plotCount Then
                                         _parameters.Active(_bandCount) = 1
-                                        ModelFitting.BuildActiveDfIndex(_parameters.ModelTables, _coxNullModel.XDNum, _parameters.Active, _fontSize)
+                                        ModelFitting.BuildActiveDfIndex(_parameters.ModelKind, _coxNullModel.XDNum, _parameters.Active, _fontSize)
                                         _coxNullModel.NumActiveXs = _fontSize
                                         CoxComputation.FitModel(_parameters, _coxNullModel, _regressionRows, _panel)
 

@@ -12,26 +12,26 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
         StyleMapper.AppendLine(OwnerPanel.RichTextBox_Notes, StringTable.ReadString(824021))
 
         ' * Get observations
-        PrimaryCurve.RowCounts.Total = ProcDataHelpers.GetNonEmptyRowCount()
-        If PrimaryCurve.RowCounts.Total < 1 Then
+        PrimaryCurve.LikelihoodCounts.Total = ProcDataHelpers.GetNonEmptyRowCount()
+        If PrimaryCurve.LikelihoodCounts.Total < 1 Then
             ' No data at all
             PrimaryCurve.ErrorMessage = StringTable.ReadString(1192951)
             Exit Sub
         End If
 
-        ReDim UpperBounds(PrimaryCurve.ReportData.NumXVars)
-        ReDim LowerBounds(PrimaryCurve.ReportData.NumXVars)
+        ReDim UpperBounds(PrimaryCurve.Model.NumXVars)
+        ReDim LowerBounds(PrimaryCurve.Model.NumXVars)
         ConfidenceLevel = 0.0
 
         ReDim ObjectListSeven(ScaleOne)
 
         GridRowSeventeen = 0
         ' ObservationTypes is sized to all rows because kept rows never exceed the row count.
-        ReDim ObservationTypes(PrimaryCurve.RowCounts.Total)
-        ReDim PrimaryCurve.ReportData.Cat(PrimaryCurve.CatVarCount)
+        ReDim ObservationTypes(PrimaryCurve.LikelihoodCounts.Total)
+        ReDim PrimaryCurve.Model.Cat(PrimaryCurve.CatVarCount)
         PrimaryCurve.NumStrata = 0
 
-        For GridRowTwelve = 1 To PrimaryCurve.RowCounts.Total
+        For GridRowTwelve = 1 To PrimaryCurve.LikelihoodCounts.Total
 
             ' Every 20 rows the loop checks for cancellation and reports progress.
             If GridRowTwelve Mod 20 = 0 Then
@@ -52,7 +52,7 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
                 If SubModelIndex <> 0 Then
                     ' A missing value among the first NumXVars variables drops the row, counted as
                     ' XMissing. A missing response or frequency keeps the row but flags it.
-                    For ValueCount = 1 To PrimaryCurve.ReportData.NumXVars
+                    For ValueCount = 1 To PrimaryCurve.Model.NumXVars
                         If ValueKinds(ValueCount).IsMissing Then
                             ProportionCount = 1   ' Missing value
                             Exit For
@@ -72,7 +72,7 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
                     With ObservationTypes(GridRowSeventeen)
                         If PrimaryCurve.FilterVarIndex = 0 Then
                             .Validate = 1
-                        ElseIf ObjectListSeven(PrimaryCurve.ReportData.Vars(PrimaryCurve.FilterVarIndex).Var.VarNo) = 1 Then
+                        ElseIf ObjectListSeven(PrimaryCurve.Model.Vars(PrimaryCurve.FilterVarIndex).Var.VarNo) = 1 Then
                             .Validate = 1
                         Else
                             .Validate = 0
@@ -87,10 +87,10 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
                         ' frequency are present at this point. Otherwise CI(0) is 0, which later
                         ' gives the row a key of its own.
                         If LabelIndex = 0 And StepSize = 0 Then
-                            ModelFitting.AddUniqueObject(ObjectListSeven(PrimaryCurve.ReportData.Vars(PrimaryCurve.ResponseVarIndex).Var.VarNo),
-                                                         PrimaryCurve.ReportData.Vars(PrimaryCurve.ResponseVarIndex).Var.DataType,
-                                                         PrimaryCurve.ReportData.Cat(0).NumC,
-                                                         PrimaryCurve.ReportData.Cat(0).C,
+                            ModelFitting.AddUniqueObject(ObjectListSeven(PrimaryCurve.Model.Vars(PrimaryCurve.ResponseVarIndex).Var.VarNo),
+                                                         PrimaryCurve.Model.Vars(PrimaryCurve.ResponseVarIndex).Var.DataType,
+                                                         PrimaryCurve.Model.Cat(0).NumC,
+                                                         PrimaryCurve.Model.Cat(0).C,
                                                          ObservationTypes(GridRowSeventeen).CI(0))
                         Else
                             .CI(0) = 0
@@ -99,7 +99,7 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
                         If PrimaryCurve.FreqVar = 0 Then
                             .Weight = 1.0
                         ElseIf Not ValueKinds(PrimaryCurve.FreqVarIndex).IsMissing Then
-                            .Weight = CDbl(ObjectListSeven(PrimaryCurve.ReportData.Vars(PrimaryCurve.FreqVarIndex).Var.VarNo))
+                            .Weight = CDbl(ObjectListSeven(PrimaryCurve.Model.Vars(PrimaryCurve.FreqVarIndex).Var.VarNo))
                             If .Weight <= 0.0 Then
                                 .Weight = 0.0
                                 ' StepSize is raised after the response level was already recorded
@@ -116,13 +116,13 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
                         ' Each kept row lands in exactly one count, checked in the order response
                         ' missing, frequency missing, validation, used.
                         If LabelIndex = 1 Then
-                            PrimaryCurve.RowCounts.YMissing += 1
+                            PrimaryCurve.LikelihoodCounts.YMissing += 1
                         ElseIf StepSize = 1 Then
-                            PrimaryCurve.RowCounts.FMissing += 1
+                            PrimaryCurve.LikelihoodCounts.FMissing += 1
                         ElseIf .Validate = 0 Then
-                            PrimaryCurve.RowCounts.Validation += 1
+                            PrimaryCurve.LikelihoodCounts.Validation += 1
                         Else
-                            PrimaryCurve.RowCounts.Used += 1
+                            PrimaryCurve.LikelihoodCounts.Used += 1
                         End If
 
                         ' Validation rows stay in the pattern list but carry weight 0, so they add
@@ -136,7 +136,7 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
 
                         If PrimaryCurve.XVarCount > 0 Then
                             For GridRowEight = 1 To PrimaryCurve.XVarCount
-                                ProportionOffset = CDbl(ObjectListSeven(PrimaryCurve.ReportData.Vars(GridRowEight).Var.VarNo))
+                                ProportionOffset = CDbl(ObjectListSeven(PrimaryCurve.Model.Vars(GridRowEight).Var.VarNo))
                                 .X(GridRowEight) = ProportionOffset
                                 If GridRowSeventeen > 1 Then
                                     ' UpperBounds keeps the smallest value seen and LowerBounds
@@ -153,10 +153,10 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
                         If PrimaryCurve.CatVarCount > 0 Then
                             For GridRowEight = 1 To PrimaryCurve.CatVarCount
                                 GridRowFive = GridRowEight + PrimaryCurve.XVarCount
-                                ModelFitting.AddUniqueObject(ObjectListSeven(PrimaryCurve.ReportData.Vars(GridRowFive).Var.VarNo),
-                                                             PrimaryCurve.ReportData.Vars(GridRowFive).Var.DataType,
-                                                             PrimaryCurve.ReportData.Cat(GridRowEight).NumC,
-                                                             PrimaryCurve.ReportData.Cat(GridRowEight).C,
+                                ModelFitting.AddUniqueObject(ObjectListSeven(PrimaryCurve.Model.Vars(GridRowFive).Var.VarNo),
+                                                             PrimaryCurve.Model.Vars(GridRowFive).Var.DataType,
+                                                             PrimaryCurve.Model.Cat(GridRowEight).NumC,
+                                                             PrimaryCurve.Model.Cat(GridRowEight).C,
                                                              ObservationTypes(GridRowSeventeen).CI(GridRowEight))
                             Next
                         End If
@@ -164,10 +164,10 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
                     End With
 
                 Else
-                    PrimaryCurve.RowCounts.XMissing += 1
+                    PrimaryCurve.LikelihoodCounts.XMissing += 1
                 End If
             Else
-                PrimaryCurve.RowCounts.Filtered += 1
+                PrimaryCurve.LikelihoodCounts.Filtered += 1
             End If
 
         Next
@@ -182,18 +182,18 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
 
         ' A response with fewer than two observed levels is padded to two, with level 0 made the
         ' reference, so NumStrata below is at least 2.
-        If PrimaryCurve.ReportData.Cat(0).NumC < 2 Then
-            ReDim Preserve PrimaryCurve.ReportData.Cat(0).C(2)
-            PrimaryCurve.ReportData.Cat(0).NumC = 2
-            PrimaryCurve.ReportData.Cat(0).C(2) = 0
-            PrimaryCurve.ReportData.Vars(PrimaryCurve.ResponseVarIndex).Ref = 0
-            PrimaryCurve.ReportData.Vars(PrimaryCurve.ResponseVarIndex).RefFlag = 1
+        If PrimaryCurve.Model.Cat(0).NumC < 2 Then
+            ReDim Preserve PrimaryCurve.Model.Cat(0).C(2)
+            PrimaryCurve.Model.Cat(0).NumC = 2
+            PrimaryCurve.Model.Cat(0).C(2) = 0
+            PrimaryCurve.Model.Vars(PrimaryCurve.ResponseVarIndex).Ref = 0
+            PrimaryCurve.Model.Vars(PrimaryCurve.ResponseVarIndex).RefFlag = 1
         End If
 
-        PrimaryCurve.NumStrata = PrimaryCurve.ReportData.Cat(0).NumC
+        PrimaryCurve.NumStrata = PrimaryCurve.Model.Cat(0).NumC
 
         ' Do we have enough data for each strata ?
-        If PrimaryCurve.ReportData.Cat(0).NumC < 2 Then
+        If PrimaryCurve.Model.Cat(0).NumC < 2 Then
             PrimaryCurve.ErrorMessage = StringTable.ReadString(1193063)
             Exit Sub
         End If
@@ -203,14 +203,14 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
             ' response or frequency. A covariate is rejected only when it is constant across all
             ' of them.
             If UpperBounds(PlotOptionOne) = LowerBounds(PlotOptionOne) Then   ' Only 1 value
-                PrimaryCurve.ErrorMessage = StringTable.ReadString(1193132) & PrimaryCurve.ReportData.VLab(PlotOptionOne) & StringTable.ReadString(1193209)
+                PrimaryCurve.ErrorMessage = StringTable.ReadString(1193132) & PrimaryCurve.Model.VLab(PlotOptionOne) & StringTable.ReadString(1193209)
                 Exit Sub
             End If
         Next
 
         For PlotOptionOne = 0 To PrimaryCurve.CatVarCount
-            If PrimaryCurve.ReportData.Cat(PlotOptionOne).NumC < 2 Then
-                PrimaryCurve.ErrorMessage = StringTable.ReadString(149670) & PrimaryCurve.ReportData.VLab(PlotOptionOne + PrimaryCurve.XVarCount) & StringTable.ReadString(1193234)
+            If PrimaryCurve.Model.Cat(PlotOptionOne).NumC < 2 Then
+                PrimaryCurve.ErrorMessage = StringTable.ReadString(149670) & PrimaryCurve.Model.VLab(PlotOptionOne + PrimaryCurve.XVarCount) & StringTable.ReadString(1193234)
                 Exit Sub
             End If
         Next
@@ -224,12 +224,12 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
 
             ' The CIS mapping produced here is what the pattern loop below uses to turn raw level
             ' indices into reordered ones.
-            CellClassifier.ReorderIndices(PrimaryCurve.ReportData.Cat(PlotOptionOne).NumC,
-                                          PrimaryCurve.ReportData.Cat(PlotOptionOne).C,
-                                          PrimaryCurve.ReportData.Cat(PlotOptionOne).CI,
-                                          PrimaryCurve.ReportData.Cat(PlotOptionOne).CIS,
-                                          PrimaryCurve.ReportData.Vars(GridRowSeven).Var)
-            PrimaryCurve.ReportData.Vars(GridRowSeven).NumLevels = PrimaryCurve.ReportData.Cat(PlotOptionOne).NumC
+            CellClassifier.ReorderIndices(PrimaryCurve.Model.Cat(PlotOptionOne).NumC,
+                                          PrimaryCurve.Model.Cat(PlotOptionOne).C,
+                                          PrimaryCurve.Model.Cat(PlotOptionOne).CI,
+                                          PrimaryCurve.Model.Cat(PlotOptionOne).CIS,
+                                          PrimaryCurve.Model.Vars(GridRowSeven).Var)
+            PrimaryCurve.Model.Vars(GridRowSeven).NumLevels = PrimaryCurve.Model.Cat(PlotOptionOne).NumC
         Next
 
         ' One weight per variable position: covariates use 1..XVarCount, and categorical variables
@@ -247,22 +247,22 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
         ' strata, CoefficientOne is 1000 and CoefficientTwo is 3000, so validation row 7 starts at
         ' 3007 and sorts after the complete rows as long as its added terms stay below that gap.
         CoefficientOne = PrimaryCurve.NumPatterns * 100
-        CoefficientTwo = PrimaryCurve.ReportData.Cat(0).NumC * CoefficientOne + CoefficientOne
+        CoefficientTwo = PrimaryCurve.Model.Cat(0).NumC * CoefficientOne + CoefficientOne
 
         For GridRowSeventeen = 1 To PrimaryCurve.NumPatterns
             With ObservationTypes(GridRowSeventeen)
                 If .CI(0) > 0 Then
                     For PlotOptionOne = 0 To PrimaryCurve.CatVarCount
                         If PlotOptionOne > 0 Then
-                            .CI(PlotOptionOne) = PrimaryCurve.ReportData.Cat(PlotOptionOne).CIS(.CI(PlotOptionOne))
+                            .CI(PlotOptionOne) = PrimaryCurve.Model.Cat(PlotOptionOne).CIS(.CI(PlotOptionOne))
                             ' The level index is first remapped through CIS to the reordered
                             ' levels, then scaled to 0..1 before weighting. Level 3 of 5 gives (3
                             ' - 1) / (5 - 1) = 0.5. NumC is at least 2 here because of the level
                             ' check above.
-                            ThresholdValue = (.CI(PlotOptionOne) - 1.0) / (PrimaryCurve.ReportData.Cat(PlotOptionOne).NumC - 1.0) * ExponentList(PrimaryCurve.XVarCount + PlotOptionOne)
+                            ThresholdValue = (.CI(PlotOptionOne) - 1.0) / (PrimaryCurve.Model.Cat(PlotOptionOne).NumC - 1.0) * ExponentList(PrimaryCurve.XVarCount + PlotOptionOne)
                             VarianceList(GridRowSeventeen) = VarianceList(GridRowSeventeen) + ThresholdValue
                         Else
-                            .CI(0) = PrimaryCurve.ReportData.Cat(0).CIS(.CI(0))
+                            .CI(0) = PrimaryCurve.Model.Cat(0).CIS(.CI(0))
                             ' The stratum does not enter the key. Every complete row starts at
                             ' CoefficientOne, so rows from different strata with the same
                             ' covariates tie here and are separated later by CI(0).
@@ -398,28 +398,28 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
 
         ReDim Preserve ObservationTypesAlt(GridRowTwelve)
 
-        ModelBuilder2.LoadCategories(0, PrimaryCurve.XVarCount, PrimaryCurve.CatVarCount, PrimaryCurve.ResponseVarIndex, CategoryKind, PrimaryCurve.ReportData)
+        ModelBuilder2.LoadCategories(0, PrimaryCurve.XVarCount, PrimaryCurve.CatVarCount, PrimaryCurve.ResponseVarIndex, CategoryKind, PrimaryCurve.Model)
 
-        If Len(PrimaryCurve.ReportData.FormError) > 0 Then
-            PrimaryCurve.ErrorMessage = PrimaryCurve.ReportData.FormError
+        If Len(PrimaryCurve.Model.FormError) > 0 Then
+            PrimaryCurve.ErrorMessage = PrimaryCurve.Model.FormError
             Exit Sub
         End If
 
-        ModelFitting.BuildTermsAndDesign(PrimaryCurve.ReportData)
+        ModelFitting.BuildTermsAndDesign(PrimaryCurve.Model)
 
-        If PrimaryCurve.ReportData.Vars(PrimaryCurve.ResponseVarIndex).RefIndex = 0 Then
-            referenceText = CStr(PrimaryCurve.ReportData.Vars(PrimaryCurve.ResponseVarIndex).Ref)
+        If PrimaryCurve.Model.Vars(PrimaryCurve.ResponseVarIndex).RefIndex = 0 Then
+            referenceText = CStr(PrimaryCurve.Model.Vars(PrimaryCurve.ResponseVarIndex).Ref)
             PrimaryCurve.ErrorMessage = StringTable.ReadString(1193301) & referenceText & StringTable.ReadString(1193360)
             Exit Sub
         End If
 
         ' FormError is checked again because BuildTermsAndDesign has run since the first check.
-        If Len(PrimaryCurve.ReportData.FormError) > 0 Then
-            PrimaryCurve.ErrorMessage = PrimaryCurve.ReportData.FormError
+        If Len(PrimaryCurve.Model.FormError) > 0 Then
+            PrimaryCurve.ErrorMessage = PrimaryCurve.Model.FormError
             Exit Sub
         End If
 
-        ModelBuilder2.BuildContrastMatrices(PrimaryCurve.XVarCount, PrimaryCurve.CatVarCount, PrimaryCurve.ReportData)
+        ModelBuilder2.BuildContrastMatrices(PrimaryCurve.XVarCount, PrimaryCurve.CatVarCount, PrimaryCurve.Model)
         ModelFitting.ComputeDesignRows(PrimaryCurve, ObservationTypesAlt)
 
         If Len(PrimaryCurve.ErrorMessage) > 0 Then
@@ -427,7 +427,7 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
         End If
 
         ' Defaults for reg menu items
-        _subModel.NumActiveXs = PrimaryCurve.ReportData.NumXs
+        _subModel.NumActiveXs = PrimaryCurve.Model.NumXs
         ' All model terms start active, each mapped to its own position.
         ReDim _subModel.IXD(_subModel.NumActiveXs)
         For PlotOptionOne = 1 To _subModel.NumActiveXs
@@ -436,9 +436,9 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
 
         ' These arrays are indexed by grid row. Filtered rows and rows dropped for missing
         ' covariates keep pattern 0 and weight 0.
-        ReDim PrimaryCurve.RowToPattern(PrimaryCurve.RowCounts.Total)
-        ReDim PrimaryCurve.RowWeight(PrimaryCurve.RowCounts.Total)
-        ReDim PrimaryCurve.RowValid(PrimaryCurve.RowCounts.Total)
+        ReDim PrimaryCurve.RowToPattern(PrimaryCurve.LikelihoodCounts.Total)
+        ReDim PrimaryCurve.RowWeight(PrimaryCurve.LikelihoodCounts.Total)
+        ReDim PrimaryCurve.RowValid(PrimaryCurve.LikelihoodCounts.Total)
 
         For GridRowSeventeen = 1 To PrimaryCurve.NumPatterns
             With ObservationTypesAlt(GridRowSeventeen)

@@ -7,7 +7,7 @@ Namespace Reporting
         Private Sub RunSearch()
             'Purpose - This subroutine runs the term search for the current model.
 
-            ModelBuilder2.BuildDesignLabels(0, PrimaryCurve.DesignCount, PrimaryCurve.MinSampleSize, PrimaryCurve.ReportData)
+            ModelBuilder2.BuildDesignLabels(0, PrimaryCurve.DesignCount, PrimaryCurve.MinSampleSize, PrimaryCurve.Model)
 
             ' SelectionMethod 0 fits every term. Any other value adds terms forward, and 2 also
             ' tries swaps after each addition.
@@ -48,17 +48,17 @@ Namespace Reporting
                 ' never left out.
                 If TableColumnCount <> 0 Then
                     'Fit each model with one term left out
-                    For AxisIndex = 1 + PrimaryCurve.ReportData.Intercept To PrimaryCurve.ReportData.NumTerms
+                    For AxisIndex = 1 + PrimaryCurve.Model.Intercept To PrimaryCurve.Model.NumTerms
                         ChartHelpers.PollForCancel()
                         SecondarySubModel = CType(_subModel.Clone(), RegressionMatrices.MLSubModelType)
 
                         ' Only slots 1 to GridRowSeven are filled, leaving the count of the
                         ' dropped term's x's unused at the end.
-                        ReDim SecondarySubModel.IXD(PrimaryCurve.ReportData.NumXs)
+                        ReDim SecondarySubModel.IXD(PrimaryCurve.Model.NumXs)
 
                         GridRowSeven = 0
-                        For PlotOptionOne = 1 To PrimaryCurve.ReportData.NumXs
-                            If PrimaryCurve.ReportData.df(PlotOptionOne).Term <> AxisIndex Then
+                        For PlotOptionOne = 1 To PrimaryCurve.Model.NumXs
+                            If PrimaryCurve.Model.df(PlotOptionOne).Term <> AxisIndex Then
                                 GridRowSeven = GridRowSeven + 1
                                 SecondarySubModel.IXD(GridRowSeven) = PlotOptionOne
                             End If
@@ -70,30 +70,30 @@ Namespace Reporting
                         SecondarySubModel.SavePred = 0
                         SecondarySubModel.SaveHessian = 0
                         SecondarySubModel.SaveBeta = 0
-                        SecondarySubModel.Model = StringTable.ReadString(1193497) + PrimaryCurve.ReportData.Terms(AxisIndex).Name
+                        SecondarySubModel.Model = StringTable.ReadString(1193497) + PrimaryCurve.Model.Terms(AxisIndex).Name
 
                         ModelFitting.FitConditionalLogistic(ObservationTypesAlt, PrimaryCurve, SecondarySubModel, OwnerPanel)
 
-                        PrimaryCurve.ReportData.Terms(AxisIndex).LogLike = SecondarySubModel.LogLike
+                        PrimaryCurve.Model.Terms(AxisIndex).LogLike = SecondarySubModel.LogLike
                     Next
                 End If
 
                 'All terms are in the model.
-                ReDim PrimaryCurve.TermsInModel(PrimaryCurve.ReportData.NumXs)
+                ReDim PrimaryCurve.TermsInModel(PrimaryCurve.Model.NumXs)
 
                 ' In this branch TermsInModel is sized and filled per x, 1 to NumXs. The stepwise
                 ' branch sizes it per term.
-                For PlotOptionOne = 1 To PrimaryCurve.ReportData.NumXs
+                For PlotOptionOne = 1 To PrimaryCurve.Model.NumXs
                     PrimaryCurve.TermsInModel(PlotOptionOne) = 1
                 Next
 
             Else
 
-                ReDim PrimaryCurve.TermsInModel(PrimaryCurve.ReportData.NumTerms)
+                ReDim PrimaryCurve.TermsInModel(PrimaryCurve.Model.NumTerms)
                 ' MaxTerms is capped at the number of terms, which bounds the step loop and
                 ' SumSpecs.
-                If PrimaryCurve.MaxTerms > PrimaryCurve.ReportData.NumTerms Then
-                    PrimaryCurve.MaxTerms = PrimaryCurve.ReportData.NumTerms
+                If PrimaryCurve.MaxTerms > PrimaryCurve.Model.NumTerms Then
+                    PrimaryCurve.MaxTerms = PrimaryCurve.Model.NumTerms
                 End If
 
                 'Initialize structures
@@ -111,7 +111,7 @@ Namespace Reporting
                 SecondarySubModel.SaveBeta = 0
 
                 'Initialize using the intercept model, if desired
-                If PrimaryCurve.ReportData.Intercept = 1 Then
+                If PrimaryCurve.Model.Intercept = 1 Then
                     SumSpecs(1).NumTerms = 1
                     SumSpecs(1).NumXs = 1
                     PrimaryCurve.TermsInModel(1) = 1
@@ -123,17 +123,17 @@ Namespace Reporting
                 WeightTwo = -1.7E+308
 
                 'Add one term at a time
-                For PowerTarget = PrimaryCurve.ReportData.Intercept + 1 To PrimaryCurve.MaxTerms
+                For PowerTarget = PrimaryCurve.Model.Intercept + 1 To PrimaryCurve.MaxTerms
                     FirstGroupCount = 0
 
                     ' Sets IXD to the x's of the terms already in, with GridRowTen as their count.
                     ' Each candidate's x's are appended after that.
-                    ModelFitting.BuildActiveDfIndex(PrimaryCurve.ReportData, SecondarySubModel.IXD, PrimaryCurve.TermsInModel, GridRowTen)
+                    ModelFitting.BuildActiveDfIndex(PrimaryCurve.Model, SecondarySubModel.IXD, PrimaryCurve.TermsInModel, GridRowTen)
 
                     ' Evaluate all terms not in model.
                     GridRowEleven = 0
-                    For AxisIndex = PrimaryCurve.ReportData.Intercept + 1 To PrimaryCurve.ReportData.NumTerms
-                        If ModelFitting.IsTermSubsetActive(AxisIndex, PrimaryCurve.HierarchyType, PrimaryCurve.ReportData, PrimaryCurve.TermsInModel) = 1 Then
+                    For AxisIndex = PrimaryCurve.Model.Intercept + 1 To PrimaryCurve.Model.NumTerms
+                        If ModelFitting.IsTermSubsetActive(AxisIndex, PrimaryCurve.HierarchyType, PrimaryCurve.Model, PrimaryCurve.TermsInModel) = 1 Then
 
                             'Clear the x's of the previous candidate
                             GridRowSeven = GridRowTen
@@ -149,10 +149,10 @@ Namespace Reporting
 
                             'Add the x's of the candidate term
                             GridRowSeven = GridRowTen
-                            GridRowEleven = PrimaryCurve.ReportData.Terms(AxisIndex).NumDF
+                            GridRowEleven = PrimaryCurve.Model.Terms(AxisIndex).NumDF
                             For LineCount = 1 To GridRowEleven
                                 GridRowSeven = GridRowSeven + 1
-                                SecondarySubModel.IXD(GridRowSeven) = PrimaryCurve.ReportData.Terms(AxisIndex).df(LineCount)
+                                SecondarySubModel.IXD(GridRowSeven) = PrimaryCurve.Model.Terms(AxisIndex).df(LineCount)
                             Next
 
                             SecondarySubModel.NumActiveXs = GridRowSeven
@@ -161,7 +161,7 @@ Namespace Reporting
                             ModelFitting.FitConditionalLogistic(ObservationTypesAlt, PrimaryCurve, SecondarySubModel, OwnerPanel)
 
                             ' If first term to add, save as step 1
-                            If PrimaryCurve.ReportData.Intercept = 1 AndAlso GridRowFour = 0 Then
+                            If PrimaryCurve.Model.Intercept = 1 AndAlso GridRowFour = 0 Then
                                 ' Logged once, on the first candidate fit: step 1 is the
                                 ' intercept-only model, scored with LLMin.
                                 GridRowFour = 1
@@ -211,25 +211,25 @@ Namespace Reporting
                     SecondarySubModel = CType(TertiarySubModel.Clone(), RegressionMatrices.MLSubModelType)
 
                     ' Swap terms while the log likelihood improves
-                    If SecondarySubModel.NumActiveXs > PrimaryCurve.ReportData.Intercept + 1 And PrimaryCurve.SelectionMethod = 2 Then
+                    If SecondarySubModel.NumActiveXs > PrimaryCurve.Model.Intercept + 1 And PrimaryCurve.SelectionMethod = 2 Then
                         ' One full pass tries to replace each term in the model, and passes repeat
                         ' while any swap was accepted.
                         Do
                             CountOffset = 0
 
-                            For GridRowThree = PrimaryCurve.ReportData.Intercept + 1 To PrimaryCurve.ReportData.NumTerms
-                                If ModelFitting.CanAddTerm(GridRowThree, PrimaryCurve.HierarchyType, PrimaryCurve.ReportData, PrimaryCurve.TermsInModel) = 1 Then
+                            For GridRowThree = PrimaryCurve.Model.Intercept + 1 To PrimaryCurve.Model.NumTerms
+                                If ModelFitting.CanAddTerm(GridRowThree, PrimaryCurve.HierarchyType, PrimaryCurve.Model, PrimaryCurve.TermsInModel) = 1 Then
                                     ' Take the term out and try each other term in its place
                                     CountLimit = 0
                                     ' The term is taken out before the candidates are checked, so
                                     ' IsTermSubsetActive judges them against the model without it.
                                     PrimaryCurve.TermsInModel(GridRowThree) = 0
 
-                                    For DetectionCount = PrimaryCurve.ReportData.Intercept + 1 To PrimaryCurve.ReportData.NumTerms
-                                        If ModelFitting.IsTermSubsetActive(DetectionCount, PrimaryCurve.HierarchyType, PrimaryCurve.ReportData, PrimaryCurve.TermsInModel) = 1 And DetectionCount <> GridRowThree Then
+                                    For DetectionCount = PrimaryCurve.Model.Intercept + 1 To PrimaryCurve.Model.NumTerms
+                                        If ModelFitting.IsTermSubsetActive(DetectionCount, PrimaryCurve.HierarchyType, PrimaryCurve.Model, PrimaryCurve.TermsInModel) = 1 And DetectionCount <> GridRowThree Then
                                             PrimaryCurve.TermsInModel(DetectionCount) = 1
 
-                                            ModelFitting.BuildActiveDfIndex(PrimaryCurve.ReportData, SecondarySubModel.IXD, PrimaryCurve.TermsInModel, GridRowTen)
+                                            ModelFitting.BuildActiveDfIndex(PrimaryCurve.Model, SecondarySubModel.IXD, PrimaryCurve.TermsInModel, GridRowTen)
                                             SecondarySubModel.NumActiveXs = GridRowTen
 
                                             ' Fit it
