@@ -140,6 +140,46 @@ Partial Module ResultHolder
         Public DoubleAlphaLabel As String
         Public ZAlpha As Double
         Public Count As Integer
+        Public StandardError As Double
+        Public DegreesOfFreedom As Double
+        Public CriticalRanges() As Double
+        Public CriticalValue As Double
+        Public OneSidedCriticalValues() As Double
+        Public TwoSidedCriticalValues() As Double
+        Public CurrentGroup As Double
+        Public IntervalCriticalValues() As Double
+        Public ColumnFormat As String
+        Public BoundCriticalValues() As Double
+        Public RangeCriticalValue As Double
+        Public TestStatistics(,) As Double
+        Public Probabilities(,) As Double
+        Public ContrastSpecs() As Double
+        Public SpecItems() As Double
+        Public CriticalMatrix(,) As Double
+        Public RangeValues() As Double
+        Public ExactCriticalValues() As Double
+        Public ExactRangeValues() As Double
+        Public ControlGroup As Double
+        Public TestStats() As Double
+        Public TestStat As Double
+        Public Txi As Double
+        Public Titles() As String
+        Public Tyi As Double
+        Public CalcEnabled As Double
+        Public RunLabel As String
+        Public ExtraCheckEnabled As Double
+        Public FullCheckEnabled As Double
+        Public Flag0A As Double
+        Public Flag0B As Double
+        Public Flag0C As Double
+        Public Flag0D As Double
+        Public Flag0E As Double
+        Public Flag1A As Double
+        Public Flag1B As Double
+        Public Flag2A As Double
+        Public Flag2B As Double
+        Public Flag99 As Double
+        Public TailCheckEnabled As Double
     End Structure
 
     Partial Structure Outcome
