@@ -101,6 +101,12 @@ Partial Module TslsDefinitions
         Public FitValue As Double
         Public GroupTitle As String
         Public IterationCount As Integer
+        Public CriterionAbbrev As String
+        Public CriterionValue As Double
+        Public ChiName As String
+        Public FName As String
+        Public ProbName As String
+        Public DegreesOfFreedom As Double
     End Structure
 
     Partial Structure ResidualStats
