@@ -24,10 +24,10 @@ Namespace Reporting
             'This saves the location of the variables
             ReDim _orderIndices(_context.NumVarsUsed)
             For CurrentVar = 1 To _context.NumVarsUsed
-                _orderIndices(CurrentVar) = _context.ReportVars.Vars(CurrentVar).Var.VarNo
+                _orderIndices(CurrentVar) = _context.Model.Vars(CurrentVar).Var.VarNo
             Next CurrentVar
 
-            ReDim _context.ReportVars.Cat(_context.TotCatCol)
+            ReDim _context.Model.Cat(_context.TotCatCol)
             _context.LogResults.Total = 0
             ' Entries is sized for every row up front so the index cannot overrun. It is trimmed
             ' to the stored rows once the loop ends.
@@ -56,7 +56,7 @@ Namespace Reporting
                     If _groupCount > 0 Then
 
                         'Check each variable for a missing value
-                        For CurrentVar = 1 To _context.ReportVars.NumXVars
+                        For CurrentVar = 1 To _context.Model.NumXVars
                             ' A numeric value is missing when it equals the -1.7E+308 sentinel. A
                             ' text value is missing when it is blank.
                             If IsNumeric(_extraValues(_orderIndices(CurrentVar))) Then
@@ -84,11 +84,11 @@ Namespace Reporting
                             .Level = _rowIndex
 
                             'resize the output vars
-                            ReDim .LowerBounds(_context.NumQuantVars + _context.ReportVars.Intercept)
+                            ReDim .LowerBounds(_context.NumQuantVars + _context.Model.Intercept)
                             ReDim .SampleSizes(_context.TotCatCol)
 
                             'this section fills in the intercept value
-                            If _context.ReportVars.Intercept <> 0 Then
+                            If _context.Model.Intercept <> 0 Then
                                 ' When there is an intercept it takes slot 1, and the quantitative
                                 ' values are shifted past it.
                                 .LowerBounds(1) = 1
@@ -97,7 +97,7 @@ Namespace Reporting
                             'this section fills in the quantitative values
                             If _context.NumQuantVars > 0 Then
                                 For CurrentVar = 1 To _context.NumQuantVars
-                                    SelectedVar = CurrentVar + _context.ReportVars.Intercept
+                                    SelectedVar = CurrentVar + _context.Model.Intercept
                                     .LowerBounds(SelectedVar) = _extraValues(_orderIndices(CurrentVar))
                                 Next CurrentVar
                             End If
@@ -109,7 +109,7 @@ Namespace Reporting
                                     ' SampleSizes holds, for each categorical column, this row's
                                     ' level index into Cat().C. That index is only the order of
                                     ' first appearance until it is remapped after the loop.
-                                    Call ModelFitting.AddUniqueObject(_extraValues(_context.ReportVars.Vars(_gridColumns).Var.VarNo), _context.ReportVars.Vars(_gridColumns).Var.DataType, _context.ReportVars.Cat(_labelWidth).NumC, _context.ReportVars.Cat(_labelWidth).C, Entries(_context.LogResults.Total).SampleSizes(_labelWidth))
+                                    Call ModelFitting.AddUniqueObject(_extraValues(_context.Model.Vars(_gridColumns).Var.VarNo), _context.Model.Vars(_gridColumns).Var.DataType, _context.Model.Cat(_labelWidth).NumC, _context.Model.Cat(_labelWidth).C, Entries(_context.LogResults.Total).SampleSizes(_labelWidth))
                                 Next _labelWidth
                             End If
 
@@ -236,45 +236,45 @@ Namespace Reporting
                 ' list is complete.
                 For CurrentVar = 1 To _context.TotCatCol
                     _tickCount = CurrentVar + _context.NumQuantVars
-                    Call CellClassifier.BuildInverseIndex(_context.ReportVars.Cat(CurrentVar).NumC, _context.ReportVars.Cat(CurrentVar).C, _context.ReportVars.Vars(_tickCount).RefFlag, _context.ReportVars.Vars(_tickCount).Ref, _context.ReportVars.Cat(CurrentVar).CI, _context.ReportVars.Cat(CurrentVar).CIS)
-                    Call CellClassifier.ReorderIndices(_context.ReportVars.Cat(CurrentVar).NumC, _context.ReportVars.Cat(CurrentVar).C, _context.ReportVars.Cat(CurrentVar).CI, _context.ReportVars.Cat(CurrentVar).CIS, _context.ReportVars.Vars(_tickCount).Var)
-                    _context.ReportVars.Vars(_tickCount).NumLevels = _context.ReportVars.Cat(CurrentVar).NumC
+                    Call CellClassifier.BuildInverseIndex(_context.Model.Cat(CurrentVar).NumC, _context.Model.Cat(CurrentVar).C, _context.Model.Vars(_tickCount).RefFlag, _context.Model.Vars(_tickCount).Ref, _context.Model.Cat(CurrentVar).CI, _context.Model.Cat(CurrentVar).CIS)
+                    Call CellClassifier.ReorderIndices(_context.Model.Cat(CurrentVar).NumC, _context.Model.Cat(CurrentVar).C, _context.Model.Cat(CurrentVar).CI, _context.Model.Cat(CurrentVar).CIS, _context.Model.Vars(_tickCount).Var)
+                    _context.Model.Vars(_tickCount).NumLevels = _context.Model.Cat(CurrentVar).NumC
                 Next CurrentVar
 
                 'replace the category indices of each row by their sorted positions
                 For _lineWidth = 1 To _context.LogResults.Total
                     With Entries(_lineWidth)
                         For CurrentVar = 1 To _context.TotCatCol
-                            .SampleSizes(CurrentVar) = _context.ReportVars.Cat(CurrentVar).CIS(.SampleSizes(CurrentVar))
+                            .SampleSizes(CurrentVar) = _context.Model.Cat(CurrentVar).CIS(.SampleSizes(CurrentVar))
                         Next CurrentVar
                     End With
                 Next _lineWidth
 
-                Call ModelBuilder2.LoadCategories(1, _context.NumQuantVars, _context.TotCatCol, _context.TotQuantInts, _categoryType, _context.ReportVars)
+                Call ModelBuilder2.LoadCategories(1, _context.NumQuantVars, _context.TotCatCol, _context.TotQuantInts, _categoryType, _context.Model)
             End If
 
             ' Each model-building step may set FormError, so it is checked before the next step
             ' runs.
-            If Len(_context.ReportVars.FormError) > 0 Then
-                _context.ErrorText = _context.ReportVars.FormError
+            If Len(_context.Model.FormError) > 0 Then
+                _context.ErrorText = _context.Model.FormError
                 Exit Sub
             End If
 
-            Call ModelFitting.BuildTermsAndDesign(_context.ReportVars)
+            Call ModelFitting.BuildTermsAndDesign(_context.Model)
 
-            If Len(_context.ReportVars.FormError) > 0 Then
-                _context.ErrorText = _context.ReportVars.FormError
+            If Len(_context.Model.FormError) > 0 Then
+                _context.ErrorText = _context.Model.FormError
                 Exit Sub
             End If
 
-            Call ModelBuilder2.BuildContrastMatrices(_context.NumQuantVars, _context.TotCatCol, _context.ReportVars)
+            Call ModelBuilder2.BuildContrastMatrices(_context.NumQuantVars, _context.TotCatCol, _context.Model)
 
-            _context.IXMax = _context.ReportVars.NumXs
+            _context.IXMax = _context.Model.NumXs
 
             Call ModelFitter.BuildDesignMatrix(_context, Entries)
 
             'all of the independent variables are active
-            _subModel.NumActiveXs = _context.ReportVars.NumXs
+            _subModel.NumActiveXs = _context.Model.NumXs
             ReDim _subModel.IXD(_subModel.NumActiveXs)
             For CurrentVar = 1 To _subModel.NumActiveXs
                 _subModel.IXD(CurrentVar) = CurrentVar
