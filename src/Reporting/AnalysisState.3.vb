@@ -20,7 +20,7 @@ Partial Friend NotInheritable Class AnalysisState
 		_records = New CoxModels.CoxRegDataType(CohortCount) {}
 		
 		_dataSet.NumRows = 0
-		_dataSet.Wdrw.Total = 0
+		_dataSet.Counts.Total = 0
 		_dataSet.NumMissing = 0
 		_dataSet.NumEvents = 0
 		_dataSet.NumCensored = 0
@@ -92,7 +92,7 @@ Partial Friend NotInheritable Class AnalysisState
 				
 				If MaxIterations = 0 Then
 					_dataSet.NumRows = _dataSet.NumRows + 1
-					_dataSet.Wdrw.Total = _dataSet.Wdrw.Total + 1
+					_dataSet.Counts.Total = _dataSet.Counts.Total + 1
 					With _records(_dataSet.NumRows)
 						.Row = _rowIndex
 						.Censor = RowCount
@@ -119,7 +119,7 @@ Partial Friend NotInheritable Class AnalysisState
 								ZoomLevel = PointSize + _dataSet.NumXs
 								' Wdrw.Total advances together with NumRows, so this indexes the
 								' same record as the With block.
-								ModelFitting.AddUniqueObject(ReportData(_dataSet.ModelKind.Vars(ZoomLevel).Var.VarNo), _dataSet.ModelKind.Vars(ZoomLevel).Var.DataType, _dataSet.ModelKind.Cat(PointSize).NumC, _dataSet.ModelKind.Cat(PointSize).C, _records(_dataSet.Wdrw.Total).CI(PointSize))
+								ModelFitting.AddUniqueObject(ReportData(_dataSet.ModelKind.Vars(ZoomLevel).Var.VarNo), _dataSet.ModelKind.Vars(ZoomLevel).Var.DataType, _dataSet.ModelKind.Cat(PointSize).NumC, _dataSet.ModelKind.Cat(PointSize).C, _records(_dataSet.Counts.Total).CI(PointSize))
 							Next PointSize
 						End If
 						If _dataSet.WeightVar > 0 Then

@@ -17,7 +17,7 @@ Partial Friend NotInheritable Class CoxReportWriter
     ReDim _regressionRows(_nodeCount)
     _parameters.RowCount = 0
 
-    _parameters.NodeCount.Total = 0
+    _parameters.Counts.Total = 0
     _parameters.NumRowsMissing = 0
     _parameters.NumCensored = 0
     _parameters.NumFailed = 0
@@ -95,7 +95,7 @@ Partial Friend NotInheritable Class CoxReportWriter
         End If
         If _columnIndex = 0 Then ' check for missing values.
           _parameters.RowCount = _parameters.RowCount + 1
-          _parameters.NodeCount.Total = _parameters.NodeCount.Total + 1
+          _parameters.Counts.Total = _parameters.Counts.Total + 1
           ' COPY DATA
           With _regressionRows(_parameters.RowCount)
             .Row = _currentRow
@@ -125,7 +125,7 @@ Partial Friend NotInheritable Class CoxReportWriter
                 With _parameters.ModelKind.Vars(_axisIndex)
                   ' NodeCount.Total and RowCount rise together, so this indexes the same row as
                   ' the enclosing With. CI holds the first-seen category index for now.
-                  ModelFitting.AddUniqueObject(_valueDefaults(.Var.VarNo), .Var.DataType, _parameters.ModelKind.Cat(_lineWidth).NumC, _parameters.ModelKind.Cat(_lineWidth).C, _regressionRows(_parameters.NodeCount.Total).CI(_lineWidth))
+                  ModelFitting.AddUniqueObject(_valueDefaults(.Var.VarNo), .Var.DataType, _parameters.ModelKind.Cat(_lineWidth).NumC, _parameters.ModelKind.Cat(_lineWidth).C, _regressionRows(_parameters.Counts.Total).CI(_lineWidth))
                 End With
               Next _lineWidth
             End If
