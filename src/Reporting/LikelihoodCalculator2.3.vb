@@ -28,7 +28,7 @@ Namespace Reporting
             Next CurrentVar
 
             ReDim _context.Model.Cat(_context.TotCatCol)
-            _context.LogResults.Total = 0
+            _context.CountKind.Total = 0
             ' Entries is sized for every row up front so the index cannot overrun. It is trimmed
             ' to the stored rows once the loop ends.
             ReDim Entries(StartCount)
@@ -78,8 +78,8 @@ Namespace Reporting
                     If _recordCount = 0 Then
 
                         'Increase the total number of rows
-                        _context.LogResults.Total = _context.LogResults.Total + 1
-                        With Entries(_context.LogResults.Total)
+                        _context.CountKind.Total = _context.CountKind.Total + 1
+                        With Entries(_context.CountKind.Total)
                             'save the row number
                             .Level = _rowIndex
 
@@ -109,7 +109,7 @@ Namespace Reporting
                                     ' SampleSizes holds, for each categorical column, this row's
                                     ' level index into Cat().C. That index is only the order of
                                     ' first appearance until it is remapped after the loop.
-                                    Call ModelFitting.AddUniqueObject(_extraValues(_context.Model.Vars(_gridColumns).Var.VarNo), _context.Model.Vars(_gridColumns).Var.DataType, _context.Model.Cat(_labelWidth).NumC, _context.Model.Cat(_labelWidth).C, Entries(_context.LogResults.Total).SampleSizes(_labelWidth))
+                                    Call ModelFitting.AddUniqueObject(_extraValues(_context.Model.Vars(_gridColumns).Var.VarNo), _context.Model.Vars(_gridColumns).Var.DataType, _context.Model.Cat(_labelWidth).NumC, _context.Model.Cat(_labelWidth).C, Entries(_context.CountKind.Total).SampleSizes(_labelWidth))
                                 Next _labelWidth
                             End If
 
@@ -214,7 +214,7 @@ Namespace Reporting
             Call ChartHelpers.PollForCancel()
 
             'Exit if no rows can be used
-            If _context.LogResults.Total <= 0 Or _context.SumFreq <= 0.0# Then
+            If _context.CountKind.Total <= 0 Or _context.SumFreq <= 0.0# Then
                 _context.ErrorText = StringTable.ReadString(978530)
                 Exit Sub
             End If
@@ -228,7 +228,7 @@ Namespace Reporting
             _context.LogLikSaturated = _context.SumYLogY - _context.SumY - _context.SumLogFact
 
             'correctly resize the entries to the number of rows used.
-            ReDim Preserve Entries(_context.LogResults.Total)
+            ReDim Preserve Entries(_context.CountKind.Total)
 
             'get the categorical values
             If _context.TotCatCol > 0 Then
@@ -242,7 +242,7 @@ Namespace Reporting
                 Next CurrentVar
 
                 'replace the category indices of each row by their sorted positions
-                For _lineWidth = 1 To _context.LogResults.Total
+                For _lineWidth = 1 To _context.CountKind.Total
                     With Entries(_lineWidth)
                         For CurrentVar = 1 To _context.TotCatCol
                             .SampleSizes(CurrentVar) = _context.Model.Cat(CurrentVar).CIS(.SampleSizes(CurrentVar))
