@@ -154,7 +154,7 @@ Partial Module ResultHolder
         Public TestStatistics(,) As Double
         Public Probabilities(,) As Double
         Public ContrastSpecs() As Double
-        Public SpecItems() As Double
+        Public SpecItems() As String
         Public CriticalMatrix(,) As Double
         Public RangeValues() As Double
         Public ExactCriticalValues() As Double
@@ -180,6 +180,7 @@ Partial Module ResultHolder
         Public Flag2B As Double
         Public Flag99 As Double
         Public TailCheckEnabled As Double
+        Public Coefficients(,) As Double
     End Structure
 
     Partial Structure Outcome
