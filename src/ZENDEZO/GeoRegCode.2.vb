@@ -315,7 +315,7 @@ Partial Public NotInheritable Class GeoRegCode
 		If ((PanelObjects(30).V(0) <> 0) And (GeoRegSum.SSType <> 0)) Then Call WriteSummarySteps(GeoRegSum, GeoSub)
 		If ((PanelObjects(31).V(0) <> 0) And (GeoRegSum.SSType <> 0)) Then Call WriteStepwiseSteps(GeoRegSum)
 		If (PanelObjects(23).V(0) <> 0) Then Call WriteCoefficientTable(GeoRegSum, GeoSub)
-		If (PanelObjects(25).V(0) <> 0) Then Call FrequencyRows(GeoRegSum, GeoSub)
+		If (PanelObjects(25).V(0) <> 0) Then Call GeoRptModelSummary(GeoRegSum, GeoSub)
 		If (PanelObjects(24).V(0) <> 0) Then Call WriteParameterEstimates(GeoRegSum, GeoSub)
 		If (PanelObjects(21).V(0) <> 0) Then Call WriteFitStatistics(GeoRegSum, GeoSub)
 		If ((GeoRegSum.SSType = 0) And (PanelObjects(197).V(0) = 1)) Then Call WriteTermTests(GeoRegSum, GeoSub)

@@ -1,0 +1,65 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class GeoRegCode
+
+    ' The default number masks: the user's two-place mask when the report style asks for the
+    ' default format, the plain mask otherwise (the masks the sibling count regressions use).
+    Private Shared ReadOnly Property cYesUser As String
+        Get
+            Return StringTable.ReadString(181898)
+        End Get
+    End Property
+
+    Private Shared ReadOnly Property cNoUser As String
+        Get
+            Return StringTable.ReadString(978404)
+        End Get
+    End Property
+
+    ' Titles of the plot sections, in the plot slots 6, 3, 4, 5 and 1 that ShowPlot fills; the
+    ' same slots carry these titles in the sibling count regressions.
+    Private Shared ReadOnly Property cFrmSectionConfigPredProbRowRanges As String
+        Get
+            Return StringTable.ReadString(1112875)
+        End Get
+    End Property
+
+    Private Shared ReadOnly Property cFrmSectionConfigPredProbValRanges As String
+        Get
+            Return StringTable.ReadString(1112932)
+        End Get
+    End Property
+
+    Private Shared ReadOnly Property cFrmSectionConfigPredObsRanges As String
+        Get
+            Return StringTable.ReadString(1112971)
+        End Get
+    End Property
+
+    Private Shared ReadOnly Property cFrmSectionConfigPlotResidObs As String
+        Get
+            Return StringTable.ReadString(1113044)
+        End Get
+    End Property
+
+    Private Shared ReadOnly Property cFrmSectionConfigLogOddsRanges As String
+        Get
+            Return StringTable.ReadString(1113089)
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The sum of Log(X + J) for J = 0 to Y - 1, that is LogGamma(Y + X) - LogGamma(X): the count
+    ''' term of the negative binomial log-likelihood with X = 1/alpha. For example, Y = 3 and X = 2
+    ''' give Log(2 * 3 * 4). Terms that are not positive add nothing.
+    ''' </summary>
+    Private Function SumLogFactorial(ByVal Y As Double, ByVal X As Double) As Double
+        Dim J As Integer
+        Dim S As Double = 0.0#
+        For J = 0 To CInt(Int(Y)) - 1
+            If X + J > 0.0# Then S = S + System.Math.Log(X + J)
+        Next J
+        Return S
+    End Function
+
+End Class
+End Namespace
