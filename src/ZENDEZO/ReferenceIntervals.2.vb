@@ -32,7 +32,7 @@ Partial Public NotInheritable Class ReferenceIntervals
         GlobalSettings.UpdateErrorCode = 0
         On Error GoTo ErrorHandler
 
-        Call InitializeArrays()
+        Call FillLests()
 
         'Get Inputs
         ReportMode = PanelObjects(26).V(0)
