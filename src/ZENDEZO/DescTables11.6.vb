@@ -5,7 +5,7 @@ Imports Reporting.Reporting2
 Namespace ZENDEZO
 Partial Public NotInheritable Class DescTables11
     Dim HeaderInfo As HeType, ResultIndex As Integer, RowDim As Integer, Captions$()
-    Dim Rulers() As RulerType, SectionCount As Integer, _sectionArray() As SectionListType, ResultNames$()
+    Dim Rulers() As RulerType, SectionCount As Integer
     Private Sub FillCellGrid(startIndex As Integer, ByRef cellGrid(,) As TableValue, ByRef tableBlock As Block)
         Dim i = 0, cellIndex As Integer
         For x = 1 To tableBlock.MaxColumn
