@@ -12,7 +12,7 @@ Partial Public NotInheritable Class Props2corr2014
         CalculateResults()
         RunAnalysis()
         BuildTables()
-        PreparePlots()
+        WriteSummaryTable()
         WriteReport()
         ComputeProperties()
     End Sub

@@ -195,7 +195,7 @@ Partial Public NotInheritable Class Props2corr2014
                         _crossTab.ColVarString = _
                             ProcDataHelpers.FormatValueLabel(_crossTab.Bp(1).VariableNames, 0.0, 0, _crossTab.ByCvars(YByVar).Var.VarNo)
                         _crossTab.SectionAddShort = _crossTab.RowVarString & StringTable.ReadString(536190) & _crossTab.ColVarString
-                        Call CrossTab2PrintResults()
+                        Call LoadPanelData()
                         ' Stops at the first pair that sets ErrorFlag. Tables already printed for
                         ' earlier pairs are kept.
                         If _crossTab.ErrorFlag Then GoTo Finished

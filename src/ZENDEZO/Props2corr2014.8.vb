@@ -13,12 +13,12 @@ Partial Public NotInheritable Class Props2corr2014
     Private Sub CalculateResults()
         ' There is no check on the mode value itself, so an unexpected ReportMode falls through to
         ' the H/I branch rather than producing an empty section.
-        Select Case RegressionData2.ReportMode
+        Select Case _detailItem.ReportMode
             Case 0
                 ' The flags are combined with Or and compared with zero. The header is written
                 ' only when at least one test in this mode is shown, so a section with no rows
                 ' gets no title or column headings either.
-                If (RegressionData2.ShowTestD Or RegressionData2.ShowTestA Or RegressionData2.ShowTestB Or RegressionData2.ShowTestC Or RegressionData2.ShowTestE) <> 0 Then
+                If (_detailItem.ShowTestD Or _detailItem.ShowTestA Or _detailItem.ShowTestB Or _detailItem.ShowTestC Or _detailItem.ShowTestE) <> 0 Then
                     ' These stops are identical in all three modes. Ten entries lay out the seven
                     ' report columns, and they must stay in step with the seven values each row
                     ' passes to AppendValues.
@@ -28,34 +28,34 @@ Partial Public NotInheritable Class Props2corr2014
                     AutoReportModule.ApplyTabPreset(3, tabStops, _rulers(6))
                     AutoReportModule.ApplyRulerJustifications(_rulers(6), _header)
                     AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1302218), 0, _header)
-                    AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1302327) & RegressionData2.ResultG.Parameter & StringTable.ReadString(1302356) & RegressionData2.ResultG.Parameter, 0, _header, 3)
+                    AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1302327) & _detailItem.ResultG.Parameter & StringTable.ReadString(1302356) & _detailItem.ResultG.Parameter, 0, _header, 3)
                     ' The three heading lines each pass seven cells, one per row column. The third
                     ' line adds RunLabel to its last heading.
                     AutoReportModule.Invoke(StringTable.ReadString(1302395), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(200780), 0, StringTable.ReadString(1106485), 0, StringTable.ReadString(525666), 0, StringTable.ReadString(826242), 0, _header)
                     AutoReportModule.Invoke(StringTable.ReadString(294134), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(834020), 0, StringTable.ReadString(294134), 0, StringTable.ReadString(976452), 0, StringTable.ReadString(1213158), 0, _header)
-                    AutoReportModule.Invoke(StringTable.ReadString(1302414), 0, StringTable.ReadString(1302433), 0, StringTable.ReadString(1302438), 0, StringTable.ReadString(1302443), 0, StringTable.ReadString(1140076), 0, StringTable.ReadString(825938), 0, RegressionData2.RunLabel & StringTable.ReadString(244240), 0, _header)
+                    AutoReportModule.Invoke(StringTable.ReadString(1302414), 0, StringTable.ReadString(1302433), 0, StringTable.ReadString(1302438), 0, StringTable.ReadString(1302443), 0, StringTable.ReadString(1140076), 0, StringTable.ReadString(825938), 0, _detailItem.RunLabel & StringTable.ReadString(244240), 0, _header)
                 End If
 
-                If RegressionData2.ShowTestA <> 0 Then
+                If _detailItem.ShowTestA <> 0 Then
                     ' New Object(7) creates slots 0 to 7. Slot 0 is never used, and slots 1 to 7
                     ' are the seven columns.
                     _rowValues = New Object(7) {}
                     ' The suffix is added when ResultE.Parameter is nonzero. The footnote written
                     ' further down uses that same value for tests A to C, so the two conditions
                     ' have to change together.
-                    _rowValues(1) = StringTable.ReadString(1302458) & If(RegressionData2.ResultE.Parameter <> 0, StringTable.ReadString(911208), "")
-                    _rowValues(2) = ListSamples.FormatNumberValue(RegressionData2.ReinforcementRatio.Value, RegressionData2.NumberFormat2)
-                    _rowValues(3) = ListSamples.FormatNumberValue(RegressionData2.ShearRatio.Value, RegressionData2.NumberFormat2)
-                    _rowValues(4) = ListSamples.FormatNumberValue(RegressionData2.DifferenceRatio.Value, RegressionData2.NumberFormat2)
-                    _rowValues(5) = ListSamples.FormatNumberValue(RegressionData2.ResultA.Ts, RegressionData2.Rounding)
-                    _rowValues(6) = ListSamples.FormatNumberValue(RegressionData2.ResultA.Prob, RegressionData2.Tolerance)
+                    _rowValues(1) = StringTable.ReadString(1302458) & If(_detailItem.ResultE.Parameter <> 0, StringTable.ReadString(911208), "")
+                    _rowValues(2) = ListSamples.FormatNumberValue(_detailItem.ReinforcementRatio.Value, _detailItem.NumberFormat2)
+                    _rowValues(3) = ListSamples.FormatNumberValue(_detailItem.ShearRatio.Value, _detailItem.NumberFormat2)
+                    _rowValues(4) = ListSamples.FormatNumberValue(_detailItem.DifferenceRatio.Value, _detailItem.NumberFormat2)
+                    _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.ResultA.Ts, _detailItem.Rounding)
+                    _rowValues(6) = ListSamples.FormatNumberValue(_detailItem.ResultA.Prob, _detailItem.Tolerance)
                     ' A probability equal to -1.7E+308 is still formatted in column 6, but it gets
                     ' no decision. Column 7 then stays Nothing and is passed to AppendValues as
                     ' Nothing.
-                    If RegressionData2.ResultA.Prob <> -1.7E+308 Then
+                    If _detailItem.ResultA.Prob <> -1.7E+308 Then
                         ' The comparison is strict. With Prob 0.05 and Alpha 0.05 the row gets
                         ' 202328, not 202321.
-                        If RegressionData2.ResultA.Prob < RegressionData2.Alpha Then
+                        If _detailItem.ResultA.Prob < _detailItem.Alpha Then
                             _rowValues(7) = StringTable.ReadString(202321)
                         Else
                             _rowValues(7) = StringTable.ReadString(202328)
@@ -64,16 +64,16 @@ Partial Public NotInheritable Class Props2corr2014
                     AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, _rowValues(7), 0, _header, "", 0)
                 End If
 
-                If RegressionData2.ShowTestB <> 0 Then
+                If _detailItem.ShowTestB <> 0 Then
                     _rowValues = New Object(7) {}
-                    _rowValues(1) = StringTable.ReadString(1302473) & If(RegressionData2.ResultE.Parameter <> 0, StringTable.ReadString(911208), "")
-                    _rowValues(2) = ListSamples.FormatNumberValue(RegressionData2.ReinforcementRatio.Value, RegressionData2.NumberFormat2)
-                    _rowValues(3) = ListSamples.FormatNumberValue(RegressionData2.ShearRatio.Value, RegressionData2.NumberFormat2)
-                    _rowValues(4) = ListSamples.FormatNumberValue(RegressionData2.DifferenceRatio.Value, RegressionData2.NumberFormat2)
-                    _rowValues(5) = ListSamples.FormatNumberValue(RegressionData2.ResultB.Ts, RegressionData2.Rounding)
-                    _rowValues(6) = ListSamples.FormatNumberValue(RegressionData2.ResultB.Prob, RegressionData2.Tolerance)
-                    If RegressionData2.ResultB.Prob <> -1.7E+308 Then
-                        If RegressionData2.ResultB.Prob < RegressionData2.Alpha Then
+                    _rowValues(1) = StringTable.ReadString(1302473) & If(_detailItem.ResultE.Parameter <> 0, StringTable.ReadString(911208), "")
+                    _rowValues(2) = ListSamples.FormatNumberValue(_detailItem.ReinforcementRatio.Value, _detailItem.NumberFormat2)
+                    _rowValues(3) = ListSamples.FormatNumberValue(_detailItem.ShearRatio.Value, _detailItem.NumberFormat2)
+                    _rowValues(4) = ListSamples.FormatNumberValue(_detailItem.DifferenceRatio.Value, _detailItem.NumberFormat2)
+                    _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.ResultB.Ts, _detailItem.Rounding)
+                    _rowValues(6) = ListSamples.FormatNumberValue(_detailItem.ResultB.Prob, _detailItem.Tolerance)
+                    If _detailItem.ResultB.Prob <> -1.7E+308 Then
+                        If _detailItem.ResultB.Prob < _detailItem.Alpha Then
                             _rowValues(7) = StringTable.ReadString(202321)
                         Else
                             _rowValues(7) = StringTable.ReadString(202328)
@@ -82,18 +82,18 @@ Partial Public NotInheritable Class Props2corr2014
                     AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, _rowValues(7), 0, _header, "", 0)
                 End If
 
-                If RegressionData2.ShowTestC <> 0 Then
+                If _detailItem.ShowTestC <> 0 Then
                     _rowValues = New Object(7) {}
-                    _rowValues(1) = StringTable.ReadString(1302508) & If(RegressionData2.ResultE.Parameter <> 0, StringTable.ReadString(911208), "")
-                    _rowValues(2) = ListSamples.FormatNumberValue(RegressionData2.ReinforcementRatio.Value, RegressionData2.NumberFormat2)
-                    _rowValues(3) = ListSamples.FormatNumberValue(RegressionData2.ShearRatio.Value, RegressionData2.NumberFormat2)
-                    _rowValues(4) = ListSamples.FormatNumberValue(RegressionData2.DifferenceRatio.Value, RegressionData2.NumberFormat2)
+                    _rowValues(1) = StringTable.ReadString(1302508) & If(_detailItem.ResultE.Parameter <> 0, StringTable.ReadString(911208), "")
+                    _rowValues(2) = ListSamples.FormatNumberValue(_detailItem.ReinforcementRatio.Value, _detailItem.NumberFormat2)
+                    _rowValues(3) = ListSamples.FormatNumberValue(_detailItem.ShearRatio.Value, _detailItem.NumberFormat2)
+                    _rowValues(4) = ListSamples.FormatNumberValue(_detailItem.DifferenceRatio.Value, _detailItem.NumberFormat2)
                     ' Test C reports no statistic, so column 5 is blank while the probability and
                     ' decision columns are filled as for A and B.
                     _rowValues(5) = ""
-                    _rowValues(6) = ListSamples.FormatNumberValue(RegressionData2.ResultC.Prob, RegressionData2.Tolerance)
-                    If RegressionData2.ResultC.Prob <> -1.7E+308 Then
-                        If RegressionData2.ResultC.Prob < RegressionData2.Alpha Then
+                    _rowValues(6) = ListSamples.FormatNumberValue(_detailItem.ResultC.Prob, _detailItem.Tolerance)
+                    If _detailItem.ResultC.Prob <> -1.7E+308 Then
+                        If _detailItem.ResultC.Prob < _detailItem.Alpha Then
                             _rowValues(7) = StringTable.ReadString(202321)
                         Else
                             _rowValues(7) = StringTable.ReadString(202328)
@@ -102,31 +102,31 @@ Partial Public NotInheritable Class Props2corr2014
                     AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, _rowValues(7), 0, _header, "", 0)
                 End If
 
-                If RegressionData2.ShowTestD <> 0 Then
+                If _detailItem.ShowTestD <> 0 Then
                     _rowValues = New Object(7) {}
                     _rowValues(1) = StringTable.ReadString(1302557)
-                    _rowValues(2) = ListSamples.FormatNumberValue(RegressionData2.ReinforcementRatio.Value, RegressionData2.NumberFormat2)
-                    _rowValues(3) = ListSamples.FormatNumberValue(RegressionData2.ShearRatio.Value, RegressionData2.NumberFormat2)
-                    _rowValues(4) = ListSamples.FormatNumberValue(RegressionData2.DifferenceRatio.Value, RegressionData2.NumberFormat2)
-                    _rowValues(5) = ListSamples.FormatNumberValue(RegressionData2.ResultD.Statistic, RegressionData2.Rounding)
-                    _rowValues(6) = ListSamples.FormatNumberValue(RegressionData2.ResultD.ProbLevel, RegressionData2.Tolerance)
+                    _rowValues(2) = ListSamples.FormatNumberValue(_detailItem.ReinforcementRatio.Value, _detailItem.NumberFormat2)
+                    _rowValues(3) = ListSamples.FormatNumberValue(_detailItem.ShearRatio.Value, _detailItem.NumberFormat2)
+                    _rowValues(4) = ListSamples.FormatNumberValue(_detailItem.DifferenceRatio.Value, _detailItem.NumberFormat2)
+                    _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.ResultD.Statistic, _detailItem.Rounding)
+                    _rowValues(6) = ListSamples.FormatNumberValue(_detailItem.ResultD.ProbLevel, _detailItem.Tolerance)
                     ' Test D's decision is copied from the result as it stands. It is not
                     ' recomputed against Alpha here, so this row ignores both the sentinel check
                     ' and the Alpha comparison used for A, B, C and E.
-                    _rowValues(7) = RegressionData2.ResultD.Decision
+                    _rowValues(7) = _detailItem.ResultD.Decision
                     AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, _rowValues(7), 0, _header, "", 0)
                 End If
 
-                If RegressionData2.ShowTestE <> 0 Then
+                If _detailItem.ShowTestE <> 0 Then
                     _rowValues = New Object(7) {}
                     _rowValues(1) = StringTable.ReadString(733164)
-                    _rowValues(2) = ListSamples.FormatNumberValue(RegressionData2.ReinforcementRatio.Value, RegressionData2.NumberFormat2)
-                    _rowValues(3) = ListSamples.FormatNumberValue(RegressionData2.ShearRatio.Value, RegressionData2.NumberFormat2)
-                    _rowValues(4) = ListSamples.FormatNumberValue(RegressionData2.DifferenceRatio.Value, RegressionData2.NumberFormat2)
-                    _rowValues(5) = ListSamples.FormatNumberValue(RegressionData2.ResultE.Statistic, RegressionData2.Rounding)
-                    _rowValues(6) = ListSamples.FormatNumberValue(RegressionData2.ResultE.ProbLevel, RegressionData2.Tolerance)
-                    If RegressionData2.ResultE.ProbLevel <> -1.7E+308 Then
-                        If RegressionData2.ResultE.ProbLevel < RegressionData2.Alpha Then
+                    _rowValues(2) = ListSamples.FormatNumberValue(_detailItem.ReinforcementRatio.Value, _detailItem.NumberFormat2)
+                    _rowValues(3) = ListSamples.FormatNumberValue(_detailItem.ShearRatio.Value, _detailItem.NumberFormat2)
+                    _rowValues(4) = ListSamples.FormatNumberValue(_detailItem.DifferenceRatio.Value, _detailItem.NumberFormat2)
+                    _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.ResultE.Statistic, _detailItem.Rounding)
+                    _rowValues(6) = ListSamples.FormatNumberValue(_detailItem.ResultE.ProbLevel, _detailItem.Tolerance)
+                    If _detailItem.ResultE.ProbLevel <> -1.7E+308 Then
+                        If _detailItem.ResultE.ProbLevel < _detailItem.Alpha Then
                             _rowValues(7) = StringTable.ReadString(202321)
                         Else
                             _rowValues(7) = StringTable.ReadString(202328)
@@ -137,23 +137,23 @@ Partial Public NotInheritable Class Props2corr2014
 
                 ' This footnote goes with the suffix added to the labels of rows A, B and C, so it
                 ' is written only under the same ResultE.Parameter condition.
-                If (RegressionData2.ResultE.Parameter <> 0) And (RegressionData2.ShowTestA Or RegressionData2.ShowTestB Or RegressionData2.ShowTestC) Then
+                If (_detailItem.ResultE.Parameter <> 0) And (_detailItem.ShowTestA Or _detailItem.ShowTestB Or _detailItem.ShowTestC) Then
                     AutoReportModule.AddFooterText(StringTable.ReadString(1302578), 0, _header, 0)
                 End If
                 ' Rows D, F and H share the label 1302557, and each of them is followed by
                 ' footnote 1302708.
-                If RegressionData2.ShowTestD <> 0 Then
+                If _detailItem.ShowTestD <> 0 Then
                     AutoReportModule.AddFooterText(StringTable.ReadString(1302708), 0, _header, 0)
                 End If
                 ' The layout is applied once, after all rows and footnotes have been appended, so
                 ' the block that is kept together covers the header, the rows and the footers. Any
                 ' new row or footnote must be added before this call.
-                If (RegressionData2.ShowTestD Or RegressionData2.ShowTestA Or RegressionData2.ShowTestB Or RegressionData2.ShowTestC Or RegressionData2.ShowTestE) <> 0 Then
+                If (_detailItem.ShowTestD Or _detailItem.ShowTestA Or _detailItem.ShowTestB Or _detailItem.ShowTestC Or _detailItem.ShowTestE) <> 0 Then
                     AutoReportModule.ApplyKeepTogetherLayout(_header, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, Enums._Precision.[Double], 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
                 End If
 
             Case 1
-                If (RegressionData2.ShowTestF Or RegressionData2.ShowTestG) <> 0 Then
+                If (_detailItem.ShowTestF Or _detailItem.ShowTestG) <> 0 Then
                     ' Mode 1 repeats the mode 0 header setup with its own title and parameter
                     ' line.
                     Dim tabStops As Double() = {0, 0.5, 2.4, 1, 1, 0.9, 0.9, 0.3, 0.7, 0.7}
@@ -174,47 +174,47 @@ Partial Public NotInheritable Class Props2corr2014
                     End Select
                     ' ResultF.Parameter is inserted twice into this line, whereas mode 0 inserts
                     ' ResultG.Parameter.
-                    AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1303189) & RegressionData2.ResultF.Parameter & StringTable.ReadString(1303218) & RegressionData2.ResultF.Parameter, 0, _header, 3)
+                    AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1303189) & _detailItem.ResultF.Parameter & StringTable.ReadString(1303218) & _detailItem.ResultF.Parameter, 0, _header, 3)
                     AutoReportModule.Invoke(StringTable.ReadString(1302395), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(200780), 0, StringTable.ReadString(1106485), 0, StringTable.ReadString(525666), 0, StringTable.ReadString(826242), 0, _header)
                     AutoReportModule.Invoke(StringTable.ReadString(294134), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(834020), 0, StringTable.ReadString(294134), 0, StringTable.ReadString(976452), 0, StringTable.ReadString(1213158), 0, _header)
-                    AutoReportModule.Invoke(StringTable.ReadString(1302414), 0, StringTable.ReadString(1302433), 0, StringTable.ReadString(1302438), 0, StringTable.ReadString(1302443), 0, StringTable.ReadString(1140076), 0, StringTable.ReadString(825938), 0, RegressionData2.RunLabel & StringTable.ReadString(244240), 0, _header)
+                    AutoReportModule.Invoke(StringTable.ReadString(1302414), 0, StringTable.ReadString(1302433), 0, StringTable.ReadString(1302438), 0, StringTable.ReadString(1302443), 0, StringTable.ReadString(1140076), 0, StringTable.ReadString(825938), 0, _detailItem.RunLabel & StringTable.ReadString(244240), 0, _header)
                 End If
 
-                If RegressionData2.ShowTestF <> 0 Then
+                If _detailItem.ShowTestF <> 0 Then
                     _rowValues = New Object(7) {}
                     _rowValues(1) = StringTable.ReadString(1302557)
-                    _rowValues(2) = ListSamples.FormatNumberValue(RegressionData2.ReinforcementRatio.Value, RegressionData2.NumberFormat2)
-                    _rowValues(3) = ListSamples.FormatNumberValue(RegressionData2.ShearRatio.Value, RegressionData2.NumberFormat2)
-                    _rowValues(4) = ListSamples.FormatNumberValue(RegressionData2.DifferenceRatio.Value, RegressionData2.NumberFormat2)
-                    _rowValues(5) = ListSamples.FormatNumberValue(RegressionData2.ResultF.Statistic, RegressionData2.Rounding)
-                    _rowValues(6) = ListSamples.FormatNumberValue(RegressionData2.ResultF.ProbLevel, RegressionData2.Tolerance)
+                    _rowValues(2) = ListSamples.FormatNumberValue(_detailItem.ReinforcementRatio.Value, _detailItem.NumberFormat2)
+                    _rowValues(3) = ListSamples.FormatNumberValue(_detailItem.ShearRatio.Value, _detailItem.NumberFormat2)
+                    _rowValues(4) = ListSamples.FormatNumberValue(_detailItem.DifferenceRatio.Value, _detailItem.NumberFormat2)
+                    _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.ResultF.Statistic, _detailItem.Rounding)
+                    _rowValues(6) = ListSamples.FormatNumberValue(_detailItem.ResultF.ProbLevel, _detailItem.Tolerance)
                     ' As for test D, the decision text comes straight from the result and Alpha is
                     ' not consulted.
-                    _rowValues(7) = RegressionData2.ResultF.Decision
+                    _rowValues(7) = _detailItem.ResultF.Decision
                     AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, _rowValues(7), 0, _header, "", 0)
                 End If
 
-                If RegressionData2.ShowTestG <> 0 Then
+                If _detailItem.ShowTestG <> 0 Then
                     _rowValues = New Object(7) {}
                     _rowValues(1) = StringTable.ReadString(733164)
-                    _rowValues(2) = ListSamples.FormatNumberValue(RegressionData2.ReinforcementRatio.Value, RegressionData2.NumberFormat2)
-                    _rowValues(3) = ListSamples.FormatNumberValue(RegressionData2.ShearRatio.Value, RegressionData2.NumberFormat2)
-                    _rowValues(4) = ListSamples.FormatNumberValue(RegressionData2.DifferenceRatio.Value, RegressionData2.NumberFormat2)
-                    _rowValues(5) = ListSamples.FormatNumberValue(RegressionData2.ResultG.Statistic, RegressionData2.Rounding)
-                    _rowValues(6) = ListSamples.FormatNumberValue(RegressionData2.ResultG.ProbLevel, RegressionData2.Tolerance)
-                    _rowValues(7) = RegressionData2.ResultG.Decision
+                    _rowValues(2) = ListSamples.FormatNumberValue(_detailItem.ReinforcementRatio.Value, _detailItem.NumberFormat2)
+                    _rowValues(3) = ListSamples.FormatNumberValue(_detailItem.ShearRatio.Value, _detailItem.NumberFormat2)
+                    _rowValues(4) = ListSamples.FormatNumberValue(_detailItem.DifferenceRatio.Value, _detailItem.NumberFormat2)
+                    _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.ResultG.Statistic, _detailItem.Rounding)
+                    _rowValues(6) = ListSamples.FormatNumberValue(_detailItem.ResultG.ProbLevel, _detailItem.Tolerance)
+                    _rowValues(7) = _detailItem.ResultG.Decision
                     AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, _rowValues(7), 0, _header, "", 0)
                 End If
 
-                If RegressionData2.ShowTestF <> 0 Then
+                If _detailItem.ShowTestF <> 0 Then
                     AutoReportModule.AddFooterText(StringTable.ReadString(1302708), 0, _header, 0)
                 End If
-                If (RegressionData2.ShowTestF Or RegressionData2.ShowTestG) <> 0 Then
+                If (_detailItem.ShowTestF Or _detailItem.ShowTestG) <> 0 Then
                     AutoReportModule.ApplyKeepTogetherLayout(_header, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, Enums._Precision.[Double], 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
                 End If
 
             Case Else
-                If (RegressionData2.ShowTestH Or RegressionData2.ShowTestI) <> 0 Then
+                If (_detailItem.ShowTestH Or _detailItem.ShowTestI) <> 0 Then
                     Dim tabStops As Double() = {0, 0.5, 2.4, 1, 1, 0.9, 0.9, 0.3, 0.7, 0.7}
                     AutoReportModule.ApplyTabPreset(3, tabStops, _rulers(6))
                     AutoReportModule.ApplyRulerJustifications(_rulers(6), _header)
@@ -231,20 +231,20 @@ Partial Public NotInheritable Class Props2corr2014
                             AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1303257), 0, _header)
                     End Select
                     ' This branch also takes the parameter from ResultF.
-                    AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1303592) & RegressionData2.ResultF.Parameter & StringTable.ReadString(1303621) & RegressionData2.ResultF.Parameter, 0, _header, 3)
+                    AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1303592) & _detailItem.ResultF.Parameter & StringTable.ReadString(1303621) & _detailItem.ResultF.Parameter, 0, _header, 3)
                     AutoReportModule.Invoke(StringTable.ReadString(1302395), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(200780), 0, StringTable.ReadString(1106485), 0, StringTable.ReadString(525666), 0, StringTable.ReadString(826242), 0, _header)
                     AutoReportModule.Invoke(StringTable.ReadString(294134), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(834020), 0, StringTable.ReadString(294134), 0, StringTable.ReadString(976452), 0, StringTable.ReadString(1213158), 0, _header)
-                    AutoReportModule.Invoke(StringTable.ReadString(1302414), 0, StringTable.ReadString(1302433), 0, StringTable.ReadString(1302438), 0, StringTable.ReadString(1302443), 0, StringTable.ReadString(1140076), 0, StringTable.ReadString(825938), 0, RegressionData2.RunLabel & StringTable.ReadString(244240), 0, _header)
+                    AutoReportModule.Invoke(StringTable.ReadString(1302414), 0, StringTable.ReadString(1302433), 0, StringTable.ReadString(1302438), 0, StringTable.ReadString(1302443), 0, StringTable.ReadString(1140076), 0, StringTable.ReadString(825938), 0, _detailItem.RunLabel & StringTable.ReadString(244240), 0, _header)
                 End If
 
                 ' This mode reports 1 - ProbLevel rather than ProbLevel, and it decides
                 ' significance on that complement. For example, a ProbLevel of 0.97 is shown as
                 ' 0.03, and with Alpha 0.05 that gives 202321.
-                If RegressionData2.ShowTestH <> 0 Then
+                If _detailItem.ShowTestH <> 0 Then
                     ' The sentinel value is passed through without subtracting it from 1, so the
                     ' row shows the sentinel and an empty decision. Note that the decision here is
                     ' an empty string, not Nothing as in the other modes.
-                    If RegressionData2.ResultF.ProbLevel = -1.7E+308 Then
+                    If _detailItem.ResultF.ProbLevel = -1.7E+308 Then
                         ' _scaleFactor and _titleText are class fields that are overwritten for
                         ' each row. Their values after this method are those of the last row
                         ' written.
@@ -252,8 +252,8 @@ Partial Public NotInheritable Class Props2corr2014
                         _titleText = ""
                     Else
                         ' The comparison is strict. A complement equal to Alpha gives 202328.
-                        _scaleFactor = 1 - RegressionData2.ResultF.ProbLevel
-                        If _scaleFactor < RegressionData2.Alpha Then
+                        _scaleFactor = 1 - _detailItem.ResultF.ProbLevel
+                        If _scaleFactor < _detailItem.Alpha Then
                             _titleText = StringTable.ReadString(202321)
                         Else
                             _titleText = StringTable.ReadString(202328)
@@ -261,22 +261,22 @@ Partial Public NotInheritable Class Props2corr2014
                     End If
                     _rowValues = New Object(7) {}
                     _rowValues(1) = StringTable.ReadString(1302557)
-                    _rowValues(2) = ListSamples.FormatNumberValue(RegressionData2.ReinforcementRatio.Value, RegressionData2.NumberFormat2)
-                    _rowValues(3) = ListSamples.FormatNumberValue(RegressionData2.ShearRatio.Value, RegressionData2.NumberFormat2)
-                    _rowValues(4) = ListSamples.FormatNumberValue(RegressionData2.DifferenceRatio.Value, RegressionData2.NumberFormat2)
-                    _rowValues(5) = ListSamples.FormatNumberValue(RegressionData2.ResultF.Statistic, RegressionData2.Rounding)
-                    _rowValues(6) = ListSamples.FormatNumberValue(_scaleFactor, RegressionData2.Tolerance)
+                    _rowValues(2) = ListSamples.FormatNumberValue(_detailItem.ReinforcementRatio.Value, _detailItem.NumberFormat2)
+                    _rowValues(3) = ListSamples.FormatNumberValue(_detailItem.ShearRatio.Value, _detailItem.NumberFormat2)
+                    _rowValues(4) = ListSamples.FormatNumberValue(_detailItem.DifferenceRatio.Value, _detailItem.NumberFormat2)
+                    _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.ResultF.Statistic, _detailItem.Rounding)
+                    _rowValues(6) = ListSamples.FormatNumberValue(_scaleFactor, _detailItem.Tolerance)
                     _rowValues(7) = _titleText
                     AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, _rowValues(7), 0, _header, "", 0)
                 End If
 
-                If RegressionData2.ShowTestI <> 0 Then
-                    If RegressionData2.ResultG.ProbLevel = -1.7E+308 Then
+                If _detailItem.ShowTestI <> 0 Then
+                    If _detailItem.ResultG.ProbLevel = -1.7E+308 Then
                         _scaleFactor = -1.7E+308
                         _titleText = ""
                     Else
-                        _scaleFactor = 1 - RegressionData2.ResultG.ProbLevel
-                        If _scaleFactor < RegressionData2.Alpha Then
+                        _scaleFactor = 1 - _detailItem.ResultG.ProbLevel
+                        If _scaleFactor < _detailItem.Alpha Then
                             _titleText = StringTable.ReadString(202321)
                         Else
                             _titleText = StringTable.ReadString(202328)
@@ -284,19 +284,19 @@ Partial Public NotInheritable Class Props2corr2014
                     End If
                     _rowValues = New Object(7) {}
                     _rowValues(1) = StringTable.ReadString(733164)
-                    _rowValues(2) = ListSamples.FormatNumberValue(RegressionData2.ReinforcementRatio.Value, RegressionData2.NumberFormat2)
-                    _rowValues(3) = ListSamples.FormatNumberValue(RegressionData2.ShearRatio.Value, RegressionData2.NumberFormat2)
-                    _rowValues(4) = ListSamples.FormatNumberValue(RegressionData2.DifferenceRatio.Value, RegressionData2.NumberFormat2)
-                    _rowValues(5) = ListSamples.FormatNumberValue(RegressionData2.ResultG.Statistic, RegressionData2.Rounding)
-                    _rowValues(6) = ListSamples.FormatNumberValue(_scaleFactor, RegressionData2.Tolerance)
+                    _rowValues(2) = ListSamples.FormatNumberValue(_detailItem.ReinforcementRatio.Value, _detailItem.NumberFormat2)
+                    _rowValues(3) = ListSamples.FormatNumberValue(_detailItem.ShearRatio.Value, _detailItem.NumberFormat2)
+                    _rowValues(4) = ListSamples.FormatNumberValue(_detailItem.DifferenceRatio.Value, _detailItem.NumberFormat2)
+                    _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.ResultG.Statistic, _detailItem.Rounding)
+                    _rowValues(6) = ListSamples.FormatNumberValue(_scaleFactor, _detailItem.Tolerance)
                     _rowValues(7) = _titleText
                     AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, _rowValues(7), 0, _header, "", 0)
                 End If
 
-                If RegressionData2.ShowTestH <> 0 Then
+                If _detailItem.ShowTestH <> 0 Then
                     AutoReportModule.AddFooterText(StringTable.ReadString(1302708), 0, _header, 0)
                 End If
-                If (RegressionData2.ShowTestH Or RegressionData2.ShowTestI) <> 0 Then
+                If (_detailItem.ShowTestH Or _detailItem.ShowTestI) <> 0 Then
                     AutoReportModule.ApplyKeepTogetherLayout(_header, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, Enums._Precision.[Double], 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
                 End If
         End Select
