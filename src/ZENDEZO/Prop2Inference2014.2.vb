@@ -201,7 +201,7 @@ Namespace ZENDEZO
 							_crossTab.ColVarString = ProcDataHelpers.FormatValueLabel(_crossTab.BreakParams(1).VariableNames, 0, 0, _crossTab.ByCvars(ColIndex).Var.VarNo)
 							_crossTab.SectionAddShort = _crossTab.RowVarString & StringTable.ReadString(536190) & _crossTab.ColVarString
 
-							Call Analysis()
+							Call LoadCounts()
 
 							' The first pair that fails ends the whole run, and later pairs are
 							' not analysed.
