@@ -1,8 +1,9 @@
 Namespace ZENDEZO
 Partial Public NotInheritable Class GeoRegCode
 
-    ' The default number masks: the user's two-place mask when the report style asks for the
-    ' default format, the plain mask otherwise (the masks the sibling count regressions use).
+    ' The default number masks for a panel value of 0: report style 2 takes cYesUser and the
+    ' other style cNoUser, the masks the sibling count regressions (ZIPcode, ZinbAnalysis) take
+    ' in the same places, the confidence-level text included.
     Private Shared ReadOnly Property cYesUser As String
         Get
             Return StringTable.ReadString(181898)
