@@ -62,5 +62,15 @@ Partial Public NotInheritable Class GeoRegCode
         Return S
     End Function
 
+    ''' <summary>
+    ''' Sets up what the plot (WMF) sections read at the end of the run: the tab stops of ruler 1,
+    ''' which AutoReportModule.SyncState takes for the section titles when the report has none of
+    ''' its own. It stands where the sibling count regressions set up their rulers (ZIPcode's
+    ''' InitRulers); RulerItems is sized by the caller.
+    ''' </summary>
+    Private Sub InitWmfName()
+        AutoReportModule.SetTabs(RulerItems(1), 7, 0.5, 1.5, 2.75, 4, 5.25, 6.5, 7, 0, 0, 0, 0, 0, 0, 0)
+    End Sub
+
 End Class
 End Namespace
