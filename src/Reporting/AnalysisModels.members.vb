@@ -11,6 +11,11 @@ Partial Module AnalysisModels
         Public Res2 As Double
         Public RobustWeight As Double
         Public Weight As Double
+        Public ObservationData As ObservationDataType
+        Public Stat As StatType
+        Public AM As AMType
+        Public Fit As FitType
+        Public Predictors As PredictorsType
     End Structure
 
     Partial Structure CurveParams
