@@ -181,6 +181,19 @@ Partial Module ResultHolder
         Public Flag99 As Double
         Public TailCheckEnabled As Double
         Public Coefficients(,) As Double
+        Public Effect As TargetSpec
+        Public Profile As TargetSpec
+        Public Section As TargetSpec
+        Public Geometry As TargetSpec
+        Public Target1 As TargetSpec
+        Public Target2 As TargetSpec
+        Public Target3 As TargetSpec
+        Public Target4 As TargetSpec
+        Public Target5 As TargetSpec
+        Public LowerTest As ZTestResult
+        Public UpperTest As ZTestResult
+        Public TTest As TailTestResult
+        Public LciTest As TailTestResult
     End Structure
 
     Partial Structure Outcome
