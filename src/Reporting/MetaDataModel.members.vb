@@ -69,6 +69,10 @@ Partial Module MetaDataModel
         Public Probability As Double
         Public Stage3 As Double
         Public Stage2 As Double
+        Public Momentum As GroupMoments
+        Public Modulus As GroupMoments
+        Public Treatment As GroupCounts
+        Public Control As GroupCounts
     End Structure
 
     Partial Structure RowItem
