@@ -67,7 +67,7 @@ Partial Module TslsDefinitions
         Public NumSample As Integer
         Public FullStr() As String
         Public NumEstimate As Integer
-        Public ExpandedBetas() As Double
+        Public ExpandedBetas() As FBBetaType
         Public CriterionName As String
         Public ErrorString As Double
         Public BestValue As Double
