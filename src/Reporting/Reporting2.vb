@@ -921,10 +921,10 @@ Module Reporting2
     Structure PanelObjType
         Dim Nd As Integer                      ' Node index
         ''' <summary>
-        ''' PanelObjType has no Clone. Values, D, ChildIndex, Parent, ControlType and XHide are
+        ''' PanelObjType has no Clone. V, D, ChildIndex, Parent, ControlType and XHide are
         ''' arrays, so an assigned copy shares all of them with the source.
         ''' </summary>
-        Dim Values() As Object                 ' Displayed value
+        Dim V() As Object                     ' Displayed value
         Dim D() As Object                      ' Default value
         Dim NChild As Integer                  ' Number of children
         Dim ChildIndex() As ChildIndexType     ' indexes of children
