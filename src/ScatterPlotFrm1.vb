@@ -75,32 +75,32 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 ' The group list is shown in GroupOrder order, so row 0 maps to group
                 ' GroupOrder(1), not group 1.
                 ng = _scatterPlot.Legend.GroupOrder(get_GroupVariableListBox().SelectedIndex + 1)
-                _scatterPlot.Legend.GLab(ng).TxT.Text = GetTextBoxJ().Text
+                _scatterPlot.Legend.GroupLabels(ng).TxT.Text = GetTextBoxJ().Text
 
             ElseIf tn = GetTextBox12().Name Then
                 ' List rows map to legend entries through these index arrays rather than directly.
-                With _scatterPlot.Legend.TLab(_groupIndexes(get_VariableListBox().SelectedIndex + 1))
+                With _scatterPlot.Legend.TextLabels(_groupIndexes(get_VariableListBox().SelectedIndex + 1))
                     .CombiningText = GetTextBox12().Text
                 End With
 
             ElseIf tn = GetTextBoxNC92().Name Then
-                _scatterPlot.Legend.VLab(_vLabIndexes(get_YVariableListBox().SelectedIndex + 1)).TxT.Text = GetTextBoxNC92().Text
+                _scatterPlot.Legend.ValueLabels2(_vLabIndexes(get_YVariableListBox().SelectedIndex + 1)).TxT.Text = GetTextBoxNC92().Text
 
             ElseIf tn = GetTextBoxNC94().Name Then
-                _scatterPlot.Legend.SLab(_sLabIndexes(get_XVariableListBox().SelectedIndex + 1)).TxT.Text = GetTextBoxNC94().Text
+                _scatterPlot.Legend.SymbolLabels(_sLabIndexes(get_XVariableListBox().SelectedIndex + 1)).TxT.Text = GetTextBoxNC94().Text
 
             ElseIf tn = get_TitleTextBox().Name Then
                 ng = _scatterPlot.Legend.GroupOrder(get_GroupVariableListBox().SelectedIndex + 1)
-                _scatterPlot.Legend.GLab(ng).Title.Text = get_TitleTextBox().Text
+                _scatterPlot.Legend.GroupLabels(ng).Title.Text = get_TitleTextBox().Text
 
             ElseIf tn = get_XLabelTextBox().Name Then
-                _scatterPlot.Legend.TLab(_groupIndexes(get_VariableListBox().SelectedIndex + 1)).Title.Text = get_XLabelTextBox().Text
+                _scatterPlot.Legend.TextLabels(_groupIndexes(get_VariableListBox().SelectedIndex + 1)).Title.Text = get_XLabelTextBox().Text
 
             ElseIf tn = get_YLabelTextBox().Name Then
-                _scatterPlot.Legend.VLab(_vLabIndexes(get_YVariableListBox().SelectedIndex + 1)).Title.Text = get_YLabelTextBox().Text
+                _scatterPlot.Legend.ValueLabels2(_vLabIndexes(get_YVariableListBox().SelectedIndex + 1)).Title.Text = get_YLabelTextBox().Text
 
             ElseIf tn = GetTextBox1().Name Then
-                _scatterPlot.Legend.SLab(_sLabIndexes(get_XVariableListBox().SelectedIndex + 1)).Title.Text = GetTextBox1().Text
+                _scatterPlot.Legend.SymbolLabels(_sLabIndexes(get_XVariableListBox().SelectedIndex + 1)).Title.Text = GetTextBox1().Text
             Else
                 ' Any other text box writes no setting and only refreshes the group list.
                 gc = _scatterPlot.Legend.GroupOrder(get_GroupVariableListBox().SelectedIndex + 1)

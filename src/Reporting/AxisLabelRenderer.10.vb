@@ -269,7 +269,7 @@ Partial Module AxisLabelRenderer
 			outStr = outStr & PrecySeparator & GridLine2(1).Serialize
 			outStr = outStr & PrecySeparator & Labs.SerializeFourTitles
 
-			outStr = outStr & PrecySeparator & Legend.Serialize
+			outStr = outStr & PrecySeparator & Legend.ToFingerprint
 
 			outStr = outStr & PrecySeparator & Meta.Serialize
 

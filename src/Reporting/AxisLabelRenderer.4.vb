@@ -167,7 +167,7 @@ Partial Module AxisLabelRenderer
 		' Each group's points fill a consecutive block of rows. FirstRow marks where the current
 		' group's block starts.
 		Temp.SPL.NumRows = FileData.NumGroups * FileData.NumPointsPerGroup
-		Temp.SPL.Labels.LabelMemorySpace()
+		Temp.SPL.Labels.LoadLabels()
 		ReDim Temp.XYData(Temp.SPL.NumRows)
 
 		Dim i As Integer

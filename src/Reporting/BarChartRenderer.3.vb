@@ -20,7 +20,7 @@ Partial Module BarChartRenderer
 		Dim iGroup As Integer
 		Dim iRow As Integer
 
-		BPStruct.SPL.Labels.Clear()
+		BPStruct.SPL.Labels.LoadLabels()
 
 		If ColType = BarChartRenderer.PlotKind.Second Then
 			Limit.NumPointsPerGroup = 3

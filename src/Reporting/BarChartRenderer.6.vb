@@ -30,13 +30,13 @@ Partial Module BarChartRenderer
             End With
         Next grp
 
-        plotIn.SPL.Labels.X = xLabel
-        plotIn.SPL.Labels.Y = yLabel
+        plotIn.SPL.Labels.LabelX = xLabel
+        plotIn.SPL.Labels.LabelY = yLabel
         ' With a single factor the group label is the same as the x label.
-        plotIn.SPL.Labels.G = plotIn.SPL.Labels.X
-        plotIn.SPL.Labels.T = title
-        plotIn.SPL.Labels.T2 = title2
-        plotIn.SPL.Labels.SetDefaults(0, labelOption, 0)
+        plotIn.SPL.Labels.GroupLabel = plotIn.SPL.Labels.LabelX
+        plotIn.SPL.Labels.LabelT = title
+        plotIn.SPL.Labels.TextLabel2 = title2
+        plotIn.SPL.Labels.LoadVariableInfo(0, labelOption, 0)
 
     End Sub
 
@@ -77,12 +77,12 @@ Partial Module BarChartRenderer
             Next level2
         Next level1
 
-        plotIn.SPL.Labels.X = xLabel
-        plotIn.SPL.Labels.Y = yLabel
-        plotIn.SPL.Labels.G = groupLabel
-        plotIn.SPL.Labels.T = title
-        plotIn.SPL.Labels.T2 = title2
-        plotIn.SPL.Labels.SetDefaults(0, labelOption, 0)
+        plotIn.SPL.Labels.LabelX = xLabel
+        plotIn.SPL.Labels.LabelY = yLabel
+        plotIn.SPL.Labels.GroupLabel = groupLabel
+        plotIn.SPL.Labels.LabelT = title
+        plotIn.SPL.Labels.TextLabel2 = title2
+        plotIn.SPL.Labels.LoadVariableInfo(0, labelOption, 0)
 
     End Sub
 
@@ -116,13 +116,13 @@ Partial Module BarChartRenderer
             Next level2
         Next level1
 
-        plotIn.SPL.Labels.X = xLabel
-        plotIn.SPL.Labels.Y = yLabel
-        plotIn.SPL.Labels.G = groupLabel
-        plotIn.SPL.Labels.T = title
+        plotIn.SPL.Labels.LabelX = xLabel
+        plotIn.SPL.Labels.LabelY = yLabel
+        plotIn.SPL.Labels.GroupLabel = groupLabel
+        plotIn.SPL.Labels.LabelT = title
         ' Same as InitTwoWayData except the second title goes to T3 instead of T2.
-        plotIn.SPL.Labels.T3 = title3
-        plotIn.SPL.Labels.SetDefaults(0, labelOption, 0)
+        plotIn.SPL.Labels.TextLabel3 = title3
+        plotIn.SPL.Labels.LoadVariableInfo(0, labelOption, 0)
 
     End Sub
 
@@ -153,11 +153,11 @@ Partial Module BarChartRenderer
             End With
         Next row
 
-        plotIn.SPL.Labels.X = xLabel
-        plotIn.SPL.Labels.Y = yLabel
-        plotIn.SPL.Labels.T = title
-        plotIn.SPL.Labels.G = plotIn.SPL.Labels.X
-        plotIn.SPL.Labels.SetDefaults(0, labelOption, 0)
+        plotIn.SPL.Labels.LabelX = xLabel
+        plotIn.SPL.Labels.LabelY = yLabel
+        plotIn.SPL.Labels.LabelT = title
+        plotIn.SPL.Labels.GroupLabel = plotIn.SPL.Labels.LabelX
+        plotIn.SPL.Labels.LoadVariableInfo(0, labelOption, 0)
     End Sub
 
     Friend Sub InitThreeWayData(ByVal numRows As Integer, ByVal numGrp1s As Integer, ByVal numGrp2s As Integer, ByVal values As Double(), ByVal grp1Indexes As Integer(), ByVal grp2Indexes As Integer(), ByVal grp1Names As String(), ByVal grp2Names As String(), ByVal xLabel As String, ByVal yLabel As String, ByVal groupLabel As String, ByVal title As String, ByVal title2 As String, ByRef plotIn As LegendDrawing.BoxPlotInStructure, Optional ByVal labelOption As Integer = 0)
@@ -194,12 +194,12 @@ Partial Module BarChartRenderer
             End With
         Next row
 
-        plotIn.SPL.Labels.X = xLabel
-        plotIn.SPL.Labels.Y = yLabel
-        plotIn.SPL.Labels.G = groupLabel
-        plotIn.SPL.Labels.T = title
-        plotIn.SPL.Labels.T2 = title2
-        plotIn.SPL.Labels.SetDefaults(0, labelOption, 0)
+        plotIn.SPL.Labels.LabelX = xLabel
+        plotIn.SPL.Labels.LabelY = yLabel
+        plotIn.SPL.Labels.GroupLabel = groupLabel
+        plotIn.SPL.Labels.LabelT = title
+        plotIn.SPL.Labels.TextLabel2 = title2
+        plotIn.SPL.Labels.LoadVariableInfo(0, labelOption, 0)
     End Sub
 
     Friend Sub ShowPlotEditor(ByVal formType As Enums._FormType, ByVal plotType As PlotKind, ByVal count As Integer, ByRef plotIn As LegendDrawing.BoxPlotInStructure, ByRef plotNumber As Integer, ByRef metaFileNames As String(), ByRef inString As String, ByVal editInteractive As Integer, ByRef panel As PanelFrm, Optional ByVal showEditor As Boolean = True)

@@ -214,7 +214,7 @@ Partial Module BarChartRenderer
             Parms &= S & GridLine2(0).Serialize
             Parms &= S & GridLine2(1).Serialize
             Parms &= S & Labs.SerializeFourTitles
-            Parms &= S & Legend.Encode
+            Parms &= S & Legend.ToFingerprint
             Parms &= S & Meta.Serialize
             ' Writes NumOrder + 1 entries. Order must have at least that many elements when this
             ' runs.

@@ -151,21 +151,21 @@ Partial Friend NotInheritable Class BeliefPropagator
         Frm.Labels.XVar = StringTable.ReadString(835642) & XColumn.ToString
         Frm.Labels.YVar = StringTable.ReadString(835642) & YColumn.ToString
         Frm.DataLabelVar = 0
-        Frm.Labels.X = Frm.Labels.XVar
-        Frm.Labels.Y = Frm.Labels.YVar
+        Frm.Labels.LabelX = Frm.Labels.XVar
+        Frm.Labels.LabelY = Frm.Labels.YVar
         Select Case PlotType
             Case 1
-                Frm.Labels.T = StringTable.ReadString(1050530) & Frm.Labels.Y & StringTable.ReadString(536181) & Frm.Labels.X
+                Frm.Labels.LabelT = StringTable.ReadString(1050530) & Frm.Labels.LabelY & StringTable.ReadString(536181) & Frm.Labels.LabelX
             Case 2
-                Frm.Labels.T = StringTable.ReadString(1050571) & Frm.Labels.Y & StringTable.ReadString(536181) & Frm.Labels.X
+                Frm.Labels.LabelT = StringTable.ReadString(1050571) & Frm.Labels.LabelY & StringTable.ReadString(536181) & Frm.Labels.LabelX
             Case Else
-                Frm.Labels.T = StringTable.ReadString(1050594) & Frm.Labels.Y & StringTable.ReadString(536181) & Frm.Labels.X
+                Frm.Labels.LabelT = StringTable.ReadString(1050594) & Frm.Labels.LabelY & StringTable.ReadString(536181) & Frm.Labels.LabelX
         End Select
-        Frm.Labels.T1 = ""
-        Frm.Labels.T2 = ""
-        Frm.Labels.G = GroupLabel
-        Frm.OutMsg = StringTable.ReadString(566654) & Frm.Labels.T
-        Frm.Labels.Initialize(0, 0, 0)
+        Frm.Labels.TextLabel1 = ""
+        Frm.Labels.TextLabel2 = ""
+        Frm.Labels.GroupLabel = GroupLabel
+        Frm.OutMsg = StringTable.ReadString(566654) & Frm.Labels.LabelT
+        Frm.Labels.LoadVariableInfo(0, 0, 0)
 
         With PanelObjects(ObjectIndex)
             Frm.PlotSubType = .PlotSubType

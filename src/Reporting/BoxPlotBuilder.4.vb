@@ -197,24 +197,24 @@ Namespace Reporting
                 ' Without break variables the groups are named from the report text. Otherwise
                 ' they use the number text, and the axis label comes from the selected factor.
                 If _breakParameters.NumVars = 0 Then
-                    _boxPlotInput.SPL.Labels.Y = StringTable.ReadString(834332)
-                    _boxPlotInput.SPL.Labels.X = StringTable.ReadString(145225)
+                    _boxPlotInput.SPL.Labels.LabelY = StringTable.ReadString(834332)
+                    _boxPlotInput.SPL.Labels.LabelX = StringTable.ReadString(145225)
                     _boxPlotInput.SPL.GroupName(1) = _leftReportText
                     _boxPlotInput.SPL.GroupName(2) = _rightReportText
                     _boxPlotInput.SPL.Grp1Name(1) = _leftReportText
                     _boxPlotInput.SPL.Grp1Name(2) = _rightReportText
                 Else
-                    _boxPlotInput.SPL.Labels.Y = ProcDataHelpers.GetVarDisplayName(_allFactors(_selectedFactor), _outputColumn, 0)
-                    _boxPlotInput.SPL.Labels.X = StringTable.ReadString(26756)
+                    _boxPlotInput.SPL.Labels.LabelY = ProcDataHelpers.GetVarDisplayName(_allFactors(_selectedFactor), _outputColumn, 0)
+                    _boxPlotInput.SPL.Labels.LabelX = StringTable.ReadString(26756)
                     _boxPlotInput.SPL.Labels.LoadVariableInfo(0, _allFactors(_selectedFactor).Var.VarNo, 0)
                     _boxPlotInput.SPL.GroupName(1) = _leftNumberText
                     _boxPlotInput.SPL.GroupName(2) = _rightNumberText
                     _boxPlotInput.SPL.Grp1Name(1) = _leftNumberText
                     _boxPlotInput.SPL.Grp1Name(2) = _rightNumberText
                 End If
-                _boxPlotInput.SPL.Labels.YVar = _boxPlotInput.SPL.Labels.Y
-                _boxPlotInput.SPL.Labels.XVar = _boxPlotInput.SPL.Labels.X
-                _boxPlotInput.SPL.Labels.T = _boxPlotInput.SPL.Labels.Y & StringTable.ReadString(536181) & _boxPlotInput.SPL.Labels.X
+                _boxPlotInput.SPL.Labels.YVar = _boxPlotInput.SPL.Labels.LabelY
+                _boxPlotInput.SPL.Labels.XVar = _boxPlotInput.SPL.Labels.LabelX
+                _boxPlotInput.SPL.Labels.LabelT = _boxPlotInput.SPL.Labels.LabelY & StringTable.ReadString(536181) & _boxPlotInput.SPL.Labels.LabelX
                 _boxPlotInput.SPL.OutMsg = StringTable.ReadString(919485)
                 _boxPlotInput.XYData = New LegendStructures.PlotArrayType(_boxPlotInput.SPL.NumRows) {}
                 ' row carries on across both loops, so group two's rows follow group one's with no

@@ -251,17 +251,17 @@ Namespace Reporting
                     .NumGrp2s = 1
                     ReDim .GroupName(2), .Grp1Name(2), .Grp2Name(2)
                     If BreakParams.NumVars = 0 Then
-                        .Labels.Y = StringTable.ReadString(834332)
-                        .Labels.X = StringTable.ReadString(145225)
+                        .Labels.LabelY = StringTable.ReadString(834332)
+                        .Labels.LabelX = StringTable.ReadString(145225)
                         .GroupName(1) = ResultLineOne
                         .GroupName(2) = ResultLineTwo
                         .Grp1Name(1) = ResultLineOne
                         .Grp1Name(2) = ResultLineTwo
 
                     Else
-                        .Labels.Y = ProcDataHelpers.GetVarDisplayName(PrimaryFactors(CurrentFactorIndex), ColumnOffset, 0)
+                        .Labels.LabelY = ProcDataHelpers.GetVarDisplayName(PrimaryFactors(CurrentFactorIndex), ColumnOffset, 0)
 
-                        .Labels.X = StringTable.ReadString(26756)
+                        .Labels.LabelX = StringTable.ReadString(26756)
                         .Labels.LoadVariableInfo(0, PrimaryFactors(CurrentFactorIndex).Var.VarNo, 0)
                         .GroupName(1) = HeaderLineTwo
                         .GroupName(2) = HeaderLineThree
@@ -269,10 +269,10 @@ Namespace Reporting
                         .Grp1Name(2) = HeaderLineThree
 
                     End If
-                    .Labels.YVar = .Labels.Y
-                    .Labels.XVar = .Labels.X
-                    .Labels.T = .Labels.Y & _
-                        StringTable.ReadString(536181) & .Labels.X
+                    .Labels.YVar = .Labels.LabelY
+                    .Labels.XVar = .Labels.LabelX
+                    .Labels.LabelT = .Labels.LabelY & _
+                        StringTable.ReadString(536181) & .Labels.LabelX
                     .OutMsg = StringTable.ReadString(919485)
                     ReDim BoxPlotInput.XYData(.NumRows)
                     counter = 0

@@ -152,20 +152,20 @@ Namespace Reporting
                 ReDim BoxPlotData.SPL.Grp1Name(2)
                 ReDim BoxPlotData.SPL.Grp2Name(2)
                 If BreakParms.NumVars = 0 Then
-                    BoxPlotData.SPL.Labels.Y = StringTable.ReadString(834332)
-                    BoxPlotData.SPL.Labels.X = StringTable.ReadString(145225)
+                    BoxPlotData.SPL.Labels.LabelY = StringTable.ReadString(834332)
+                    BoxPlotData.SPL.Labels.LabelX = StringTable.ReadString(145225)
                     BoxPlotData.SPL.GroupName(1) = Group1Label : BoxPlotData.SPL.GroupName(2) = Group2Label
                     BoxPlotData.SPL.Grp1Name(1) = Group1Label : BoxPlotData.SPL.Grp1Name(2) = Group2Label
                 Else
-                    BoxPlotData.SPL.Labels.Y = ProcDataHelpers.GetVarDisplayName(FactorList(FactorIndex), Counter2, 0)
-                    BoxPlotData.SPL.Labels.X = StringTable.ReadString(26756)
+                    BoxPlotData.SPL.Labels.LabelY = ProcDataHelpers.GetVarDisplayName(FactorList(FactorIndex), Counter2, 0)
+                    BoxPlotData.SPL.Labels.LabelX = StringTable.ReadString(26756)
                     BoxPlotData.SPL.Labels.LoadVariableInfo(0, FactorList(FactorIndex).Var.VarNo, 0)
                     BoxPlotData.SPL.GroupName(1) = Header2 : BoxPlotData.SPL.GroupName(2) = Header3
                     BoxPlotData.SPL.Grp1Name(1) = Header2 : BoxPlotData.SPL.Grp1Name(2) = Header3
                 End If
-                BoxPlotData.SPL.Labels.YVar = BoxPlotData.SPL.Labels.Y
-                BoxPlotData.SPL.Labels.XVar = BoxPlotData.SPL.Labels.X
-                BoxPlotData.SPL.Labels.T = BoxPlotData.SPL.Labels.Y & StringTable.ReadString(536181) & BoxPlotData.SPL.Labels.X
+                BoxPlotData.SPL.Labels.YVar = BoxPlotData.SPL.Labels.LabelY
+                BoxPlotData.SPL.Labels.XVar = BoxPlotData.SPL.Labels.LabelX
+                BoxPlotData.SPL.Labels.LabelT = BoxPlotData.SPL.Labels.LabelY & StringTable.ReadString(536181) & BoxPlotData.SPL.Labels.LabelX
                 BoxPlotData.SPL.OutMsg = StringTable.ReadString(919485)
                 ReDim BoxPlotData.XYData(BoxPlotData.SPL.NumRows)
 

@@ -39,14 +39,14 @@ Partial Friend NotInheritable Class CensorSummaryReport
 
       .Labels.XVar = Aliases(DefaultIndex + 1)
       .Labels.YVar = Aliases(1)
-      .Labels.X = .Labels.XVar
-      .Labels.Y = .Labels.YVar
-      .Labels.T = .Labels.Y + StringTable.ReadString(566694) + .Labels.X
-      .Labels.T1 = ""
-      .Labels.T2 = ""
-      .Labels.G = StringTable.ReadString(374982)
-      .OutMsg = StringTable.ReadString(566654) + .Labels.T
-      .Labels.SetFormat(Values(DefaultIndex + 1).VarNo, 0, 0)
+      .Labels.LabelX = .Labels.XVar
+      .Labels.LabelY = .Labels.YVar
+      .Labels.LabelT = .Labels.LabelY + StringTable.ReadString(566694) + .Labels.LabelX
+      .Labels.TextLabel1 = ""
+      .Labels.TextLabel2 = ""
+      .Labels.GroupLabel = StringTable.ReadString(374982)
+      .OutMsg = StringTable.ReadString(566654) + .Labels.LabelT
+      .Labels.LoadVariableInfo(Values(DefaultIndex + 1).VarNo, 0, 0)
       With PanelObjects(Seed)
         SP.PlotSubType = .PlotSubType
         SP.ShowRadiusPct = .ShowRadiusPct

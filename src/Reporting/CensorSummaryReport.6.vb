@@ -39,15 +39,15 @@ Partial Friend NotInheritable Class CensorSummaryReport
 
         PT.Labels.XVar = Aliases(2)
         PT.Labels.YVar = Aliases(1)
-        PT.Labels.X = PT.Labels.XVar
-        PT.Labels.Y = PT.Labels.YVar
-        PT.Labels.T = PT.Labels.Y + " vs. " + PT.Labels.X
-        PT.Labels.T1 = ""
-        PT.Labels.T2 = ""
+        PT.Labels.LabelX = PT.Labels.XVar
+        PT.Labels.LabelY = PT.Labels.YVar
+        PT.Labels.LabelT = PT.Labels.LabelY + " vs. " + PT.Labels.LabelX
+        PT.Labels.TextLabel1 = ""
+        PT.Labels.TextLabel2 = ""
 
-        PT.Labels.G = "Percentile"
+        PT.Labels.GroupLabel = "Percentile"
         PT.OutMsg = "Stress Plot for Case " + RightIndex.ToString
-        PT.Labels.TS(CensorRegion.StressVar, 0, 0)
+        PT.Labels.LoadVariableInfo(CensorRegion.StressVar, 0, 0)
 
         PT.PlotSubType = PanelObjects(Seed).PlotSubType
         PT.ShowRadiusPct = PanelObjects(Seed).ShowRadiusPct

@@ -24,7 +24,7 @@ Partial Module ChartPresets
         plotData.SPL.GroupName(1) = StringTable.ReadString(121486)
 
         ' Cleared before any point is added, so labels from an earlier fill do not remain.
-        plotData.SPL.Labels.Clear()
+        plotData.SPL.Labels.LoadLabels()
 
         Dim lineIndex As Integer
         Dim dataXMin, dataXMax, axisXMax, axisXMin, xScale, boundYMax, boundYMin, dataYMax, dataYMin, axisYMax, axisYMin, yScale As Double

@@ -94,7 +94,7 @@ Partial Friend Module ChartPresets
             ReDim GridLine1(1)
             ReDim GridLine2(1)
             ReDim GridLineStage(1)
-            Legend.AllocateArrays()
+            Legend.InitializeMargins()
             Labs.AllocateArrays()
             ' The PD fields assigned further down replace what this call gives them, so it must
             ' stay ahead of them.
@@ -200,66 +200,66 @@ Partial Friend Module ChartPresets
                 Legend.GroupOrder(I) = I
             Next I
             Legend.NumGLab = NumSyms
-            ReDim Legend.GLab(Legend.NumGLab)
+            ReDim Legend.GroupLabels(Legend.NumGLab)
             For I As Int32 = 0 To Legend.NumGLab
-                PlotRenderer3.ConfigureLegendGroup(1, I, Legend.GLab(I))
+                PlotRenderer3.ConfigureLegendGroup(1, I, Legend.GroupLabels(I))
             Next I
             Legend.GLabUseActualSymSize = 0
             Legend.GLabWidthSource = _GroupLabelWidthSourceType.Auto
             Legend.VertSpacingType = _LegendVertLabelSpacingType.Auto
             Legend.GLabSymDisplayType = _LegendSymbolDisplayType.All
-            Legend.GLab(1).TxT.Text = StringTable.ReadString(328493)
-            Legend.GLab(2).TxT.Text = StringTable.ReadString(328514)
-            Legend.GLab(3).TxT.Text = StringTable.ReadString(101561)
+            Legend.GroupLabels(1).TxT.Text = StringTable.ReadString(328493)
+            Legend.GroupLabels(2).TxT.Text = StringTable.ReadString(328514)
+            Legend.GroupLabels(3).TxT.Text = StringTable.ReadString(101561)
             '
             Legend.TLabColorSource = _TitleLabelColorSourceType.UniqueColorEachTitle
             Legend.TLabWidthSource = _GroupLabelWidthSourceType.Auto
             ' Upper bound 9 gives TLab(0) to TLab(9), and the texts below fill 1 to 9.
             Legend.NumTLab = 9
-            ReDim Legend.TLab(Legend.NumTLab)
+            ReDim Legend.TextLabels(Legend.NumTLab)
             For I As Int32 = 0 To Legend.NumTLab
-                PlotRenderer3.ConfigureLegendGroup(2, I, Legend.TLab(I))
+                PlotRenderer3.ConfigureLegendGroup(2, I, Legend.TextLabels(I))
                 ' Every title label except TLab(1) is shown, including TLab(0). TLab(1) still gets
                 ' text below for both data types.
-                If I <> 1 Then Legend.TLab(I).Show = 1
+                If I <> 1 Then Legend.TextLabels(I).Show = 1
             Next I
-            Legend.TLab(2).TxT.Text = StringTable.ReadString(206971)
+            Legend.TextLabels(2).TxT.Text = StringTable.ReadString(206971)
             Select Case DataType
                 ' Title label 4 has three texts: one for ScaleKindOne, one for ScaleKindThree, and
                 ' one for every other kind.
-                Case DataKind.ScaleKindOne : Legend.TLab(4).TxT.Text = StringTable.ReadString(327333)
-                Case DataKind.ScaleKindThree : Legend.TLab(4).TxT.Text = StringTable.ReadString(328172)
-                Case Else : Legend.TLab(4).TxT.Text = StringTable.ReadString(322269)
+                Case DataKind.ScaleKindOne : Legend.TextLabels(4).TxT.Text = StringTable.ReadString(327333)
+                Case DataKind.ScaleKindThree : Legend.TextLabels(4).TxT.Text = StringTable.ReadString(328172)
+                Case Else : Legend.TextLabels(4).TxT.Text = StringTable.ReadString(322269)
             End Select
             Select Case DataType
                 Case DataKind.ScaleKindThree
-                    Legend.TLab(1).TxT.Text = StringTable.ReadString(31995)
-                    Legend.TLab(5).TxT.Text = StringTable.ReadString(328201)
-                    Legend.TLab(8).TxT.Text = StringTable.ReadString(328230)
+                    Legend.TextLabels(1).TxT.Text = StringTable.ReadString(31995)
+                    Legend.TextLabels(5).TxT.Text = StringTable.ReadString(328201)
+                    Legend.TextLabels(8).TxT.Text = StringTable.ReadString(328230)
                 Case Else
-                    Legend.TLab(1).TxT.Text = StringTable.ReadString(323095)
-                    Legend.TLab(5).TxT.Text = StringTable.ReadString(321934)
-                    Legend.TLab(8).TxT.Text = StringTable.ReadString(321057)
+                    Legend.TextLabels(1).TxT.Text = StringTable.ReadString(323095)
+                    Legend.TextLabels(5).TxT.Text = StringTable.ReadString(321934)
+                    Legend.TextLabels(8).TxT.Text = StringTable.ReadString(321057)
             End Select
-            Legend.TLab(9).TxT.Text = StringTable.ReadString(320799)
-            Legend.TLab(3).TxT.Text = StringTable.ReadString(47414)
-            Legend.TLab(6).TxT.Text = StringTable.ReadString(321581)
-            Legend.TLab(7).TxT.Text = StringTable.ReadString(321319)
+            Legend.TextLabels(9).TxT.Text = StringTable.ReadString(320799)
+            Legend.TextLabels(3).TxT.Text = StringTable.ReadString(47414)
+            Legend.TextLabels(6).TxT.Text = StringTable.ReadString(321581)
+            Legend.TextLabels(7).TxT.Text = StringTable.ReadString(321319)
             '
             Legend.VLabColorSource = 0
             Legend.VLabWidthSource = _GroupLabelWidthSourceType.Auto
             Legend.NumVLab = 1
-            ReDim Legend.VLab(Legend.NumVLab)
+            ReDim Legend.ValueLabels2(Legend.NumVLab)
             For I As Int32 = 0 To Legend.NumVLab
-                PlotRenderer3.ConfigureLegendGroup(3, I, Legend.VLab(I))
+                PlotRenderer3.ConfigureLegendGroup(3, I, Legend.ValueLabels2(I))
             Next I
             Legend.SLabColorSource = 0
             Legend.SLabUseActualSymSize = 1
             Legend.SLabDisplayAsSquares = 0
             Legend.NumSLab = 1
-            ReDim Legend.SLab(Legend.NumSLab)
+            ReDim Legend.SymbolLabels(Legend.NumSLab)
             For I As Int32 = 0 To Legend.NumSLab
-                PlotRenderer3.ConfigureLegendGroup(4, I, Legend.SLab(I))
+                PlotRenderer3.ConfigureLegendGroup(4, I, Legend.SymbolLabels(I))
             Next I
             '
             NumLines = 1

@@ -22,7 +22,7 @@ Partial Module ChartPresets
 				ReDim GridLine1(1)
 				ReDim GridLine2(1)
 				ReDim GridLineStage(1)
-				Legend.Clear()
+				Legend.InitializeMargins()
 				Labs.Clear()
 				InitializePlotFrame(PD)
 				Meta.Clear()
@@ -65,7 +65,7 @@ Partial Module ChartPresets
 				i = i + 1
 				Labs.Parse(s(i))
 				i = i + 1
-				Legend.Parse(3, s(i), 17)
+				Legend.LoadLegend(3, s(i), 17)
 				i = i + 1
 				Meta.Parse(s(i))
 				ReDim Order(NumOrder)
@@ -164,7 +164,7 @@ Partial Module ChartPresets
 			Serialize = Serialize + delimiter + GridLine2(0).Serialize
 			Serialize = Serialize + delimiter + GridLine2(1).Serialize
 			Serialize = Serialize + delimiter + Labs.Serialize
-			Serialize = Serialize + delimiter + Legend.Serialize
+			Serialize = Serialize + delimiter + Legend.ToFingerprint
 			Serialize = Serialize + delimiter + Meta.Serialize
 			' Copies the displayed SubOrder back into Order through SubOrderIndexes before Order
 			' is written. Serialize therefore changes Order, and edits made through SubOrder are

@@ -224,13 +224,13 @@ Module ChartTitleBuilder
             title = leadTitle & tailTitle
         End If
 
-        parms.Labels.T = title
-        parms.Labels.T1 = leadTitle
-        parms.Labels.T2 = tailTitle
+        parms.Labels.LabelT = title
+        parms.Labels.TextLabel1 = leadTitle
+        parms.Labels.TextLabel2 = tailTitle
 
-        parms.Labels.X = names(xIndex)
-        parms.Labels.Y = names(yIndex)
-        parms.Labels.G = names(groupId)
+        parms.Labels.LabelX = names(xIndex)
+        parms.Labels.LabelY = names(yIndex)
+        parms.Labels.GroupLabel = names(groupId)
     End Sub
     Public Sub BuildArrayChartLabels(ByRef titles As Reporting2.PassChartTitlesType, ByRef column As Integer, ByRef counts As Integer(), ByRef formats As Integer(), ByRef powerDisplay As Integer, ByRef labelSet As Integer, ByRef skipFirst As Integer, ByRef yIndex As Integer, ByRef skipSecond As Integer, ByRef xIndex As Integer, ByRef groupId As Integer, ByRef groupNameIndex As Integer, ByRef values As Double(,), ByRef names As String(), ByRef parms As LegendStructures.SpInParmsType, ByRef plot As Reporting2.PassPlotType)
         Dim groupSkip As Integer
@@ -330,18 +330,18 @@ Module ChartTitleBuilder
         tailTitle = tempStr
         tempStr = leadTitle & ("   n ") & tailTitle
 
-        parms.Labels.T = tempStr
+        parms.Labels.LabelT = tempStr
 
-        parms.Labels.T1 = leadTitle
-        parms.Labels.T2 = tailTitle
+        parms.Labels.TextLabel1 = leadTitle
+        parms.Labels.TextLabel2 = tailTitle
 
         tempStr = ""
 
-        parms.Labels.X = names(xIndex)
-        parms.Labels.Y = names(yIndex)
+        parms.Labels.LabelX = names(xIndex)
+        parms.Labels.LabelY = names(yIndex)
 
         If counts(groupId) > 1 Then
-            parms.Labels.G = names(groupNameIndex)
+            parms.Labels.GroupLabel = names(groupNameIndex)
         End If
     End Sub
 
@@ -495,61 +495,61 @@ Module ChartTitleBuilder
             tempStr = leadTitle & tailTitle
 
         End If
-        parms.Labels.T1 = leadTitle
-        parms.Labels.T2 = tailTitle
+        parms.Labels.TextLabel1 = leadTitle
+        parms.Labels.TextLabel2 = tailTitle
 
-        parms.Labels.T = tempStr
+        parms.Labels.LabelT = tempStr
 
         tempStr = ""
 
 
         If xIndex = titles.IdBeta Then
             If plot.PowerDisplay = 0 Then
-                parms.Labels.X = axisNames(xIndex)
+                parms.Labels.LabelX = axisNames(xIndex)
             Else
-                parms.Labels.X = axisNames(xIndex)
+                parms.Labels.LabelX = axisNames(xIndex)
             End If
         ElseIf xIndex = titles.IdPower Then
             If plot.PowerDisplay = 0 Then
-                parms.Labels.X = axisNames(xIndex)
+                parms.Labels.LabelX = axisNames(xIndex)
             Else
-                parms.Labels.X = axisNames(xIndex)
+                parms.Labels.LabelX = axisNames(xIndex)
             End If
         Else
-            parms.Labels.X = axisNames(xIndex)
+            parms.Labels.LabelX = axisNames(xIndex)
         End If
 
         If yIndex = titles.IdBeta Then
             If plot.PowerDisplay = 0 Then
-                parms.Labels.Y = axisNames(yIndex)
+                parms.Labels.LabelY = axisNames(yIndex)
             Else
-                parms.Labels.Y = axisNames(yIndex)
+                parms.Labels.LabelY = axisNames(yIndex)
             End If
         ElseIf yIndex = titles.IdPower Then
             If plot.PowerDisplay = 0 Then
-                parms.Labels.Y = axisNames(yIndex)
+                parms.Labels.LabelY = axisNames(yIndex)
             Else
-                parms.Labels.Y = axisNames(yIndex)
+                parms.Labels.LabelY = axisNames(yIndex)
             End If
         Else
-            parms.Labels.Y = axisNames(yIndex)
+            parms.Labels.LabelY = axisNames(yIndex)
         End If
 
         If counts(groupId) > 1 Then
             If groupId = titles.IdBeta Then
                 If plot.PowerDisplay = 0 Then
-                    parms.Labels.G = axisNames(groupId)
+                    parms.Labels.GroupLabel = axisNames(groupId)
                 Else
-                    parms.Labels.G = axisNames(groupId)
+                    parms.Labels.GroupLabel = axisNames(groupId)
                 End If
             ElseIf groupId = titles.IdPower Then
                 If plot.PowerDisplay = 0 Then
-                    parms.Labels.G = axisNames(groupId)
+                    parms.Labels.GroupLabel = axisNames(groupId)
                 Else
-                    parms.Labels.G = axisNames(groupId)
+                    parms.Labels.GroupLabel = axisNames(groupId)
                 End If
             Else
-                parms.Labels.G = axisNames(groupId)
+                parms.Labels.GroupLabel = axisNames(groupId)
             End If
         End If
     End Sub
@@ -725,64 +725,64 @@ Module ChartTitleBuilder
 
         End If
 
-        parms.Labels.T1 = leadTitle
-        parms.Labels.T2 = tailTitle
-        parms.Labels.T = tempStr
+        parms.Labels.TextLabel1 = leadTitle
+        parms.Labels.TextLabel2 = tailTitle
+        parms.Labels.LabelT = tempStr
 
         tempStr = ""
 
         If xIndex = titles.IdBeta Then
             If plot.PowerDisplay = 0 Then
-                parms.Labels.X = axisNames(xIndex)
+                parms.Labels.LabelX = axisNames(xIndex)
             Else
-                parms.Labels.X = axisNames(xIndex)
+                parms.Labels.LabelX = axisNames(xIndex)
             End If
 
 
         ElseIf xIndex = titles.IdPower Then
 
             If plot.PowerDisplay = 0 Then
-                parms.Labels.X = axisNames(xIndex)
+                parms.Labels.LabelX = axisNames(xIndex)
             Else
-                parms.Labels.X = axisNames(xIndex)
+                parms.Labels.LabelX = axisNames(xIndex)
             End If
         Else
-            parms.Labels.X = axisNames(xIndex)
+            parms.Labels.LabelX = axisNames(xIndex)
 
         End If
 
 
         If yIndex = titles.IdBeta Then
             If plot.PowerDisplay = 0 Then
-                parms.Labels.Y = axisNames(yIndex)
+                parms.Labels.LabelY = axisNames(yIndex)
             Else
-                parms.Labels.Y = axisNames(yIndex)
+                parms.Labels.LabelY = axisNames(yIndex)
             End If
         ElseIf yIndex = titles.IdPower Then
             If plot.PowerDisplay = 0 Then
-                parms.Labels.Y = axisNames(yIndex)
+                parms.Labels.LabelY = axisNames(yIndex)
             Else
-                parms.Labels.Y = axisNames(yIndex)
+                parms.Labels.LabelY = axisNames(yIndex)
             End If
         Else
-            parms.Labels.Y = axisNames(yIndex)
+            parms.Labels.LabelY = axisNames(yIndex)
         End If
 
         If counts(groupId) > 1 Then
             If groupId = titles.IdBeta Then
                 If plot.PowerDisplay = 0 Then
-                    parms.Labels.G = axisNames(groupId)
+                    parms.Labels.GroupLabel = axisNames(groupId)
                 Else
-                    parms.Labels.G = axisNames(groupId)
+                    parms.Labels.GroupLabel = axisNames(groupId)
                 End If
             ElseIf groupId = titles.IdPower Then
                 If plot.PowerDisplay = 0 Then
-                    parms.Labels.G = axisNames(groupId)
+                    parms.Labels.GroupLabel = axisNames(groupId)
                 Else
-                    parms.Labels.G = axisNames(groupId)
+                    parms.Labels.GroupLabel = axisNames(groupId)
                 End If
             Else
-                parms.Labels.G = axisNames(groupId)
+                parms.Labels.GroupLabel = axisNames(groupId)
             End If
         End If
     End Sub

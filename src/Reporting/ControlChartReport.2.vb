@@ -245,16 +245,16 @@ SkipColumns:
 
 		Parms.Labels.XVar = StringTable.ReadString(834020)
 		Parms.Labels.YVar = StringTable.ReadString(181901)
-		Parms.Labels.T = StringTable.ReadString(596590)
+		Parms.Labels.LabelT = StringTable.ReadString(596590)
 		Parms.DataLabelVar = 0
 
-		Parms.Labels.X = Parms.Labels.XVar
-		Parms.Labels.Y = Parms.Labels.YVar
-		Parms.Labels.T1 = ""
-		Parms.Labels.T2 = ""
-		Parms.Labels.G = StringTable.ReadString(26756)
-		Parms.OutMsg = Parms.Labels.T
-		Parms.Labels.SetDefaults(0, 0, 0)
+		Parms.Labels.LabelX = Parms.Labels.XVar
+		Parms.Labels.LabelY = Parms.Labels.YVar
+		Parms.Labels.TextLabel1 = ""
+		Parms.Labels.TextLabel2 = ""
+		Parms.Labels.GroupLabel = StringTable.ReadString(26756)
+		Parms.OutMsg = Parms.Labels.LabelT
+		Parms.Labels.LoadVariableInfo(0, 0, 0)
 
 		Dim Points As LegendStructures.PlotArrayType()
 		Dim Mirror As Integer

@@ -78,14 +78,14 @@ Private Sub AddScatterPlotPage(ByRef wmf As RegressionModule.WmfNameType)
    spIn.DataLabelVar = 1
    spIn.Labels.XVar = StringTable.ReadString(862847) & Capacity.ToString
    spIn.Labels.YVar = StringTable.ReadString(862847) & Index.ToString
-   spIn.Labels.X = spIn.Labels.XVar
-   spIn.Labels.Y = spIn.Labels.YVar
-   spIn.Labels.T = StringTable.ReadString(1206355) & spIn.Labels.Y & StringTable.ReadString(536181) & spIn.Labels.X
-   spIn.Labels.T1 = ""
-   spIn.Labels.T2 = ""
-   spIn.Labels.G = StringTable.ReadString(112786)
-   spIn.OutMsg = spIn.Labels.T
-   spIn.Labels.SetStyle(0, 0, 0)
+   spIn.Labels.LabelX = spIn.Labels.XVar
+   spIn.Labels.LabelY = spIn.Labels.YVar
+   spIn.Labels.LabelT = StringTable.ReadString(1206355) & spIn.Labels.LabelY & StringTable.ReadString(536181) & spIn.Labels.LabelX
+   spIn.Labels.TextLabel1 = ""
+   spIn.Labels.TextLabel2 = ""
+   spIn.Labels.GroupLabel = StringTable.ReadString(112786)
+   spIn.OutMsg = spIn.Labels.LabelT
+   spIn.Labels.LoadVariableInfo(0, 0, 0)
    Dim plotArray() As LegendStructures.PlotArrayType
    With _panelObjects(Cycle)
       spIn.PlotSubType = .PlotSubType
@@ -140,14 +140,14 @@ Private Sub AddIndexPlotPage(ByRef wmf As RegressionModule.WmfNameType)
    spIn.DataLabelVar = 0
    spIn.Labels.XVar = StringTable.ReadString(833857)
    spIn.Labels.YVar = StringTable.ReadString(1206372)
-   spIn.Labels.X = spIn.Labels.XVar
-   spIn.Labels.Y = spIn.Labels.YVar
-   spIn.Labels.T = StringTable.ReadString(1206403)
-   spIn.Labels.T1 = ""
-   spIn.Labels.T2 = ""
-   spIn.Labels.G = StringTable.ReadString(112786)
-   spIn.OutMsg = spIn.Labels.T
-   spIn.Labels.SetStyle(0, 0, 0)
+   spIn.Labels.LabelX = spIn.Labels.XVar
+   spIn.Labels.LabelY = spIn.Labels.YVar
+   spIn.Labels.LabelT = StringTable.ReadString(1206403)
+   spIn.Labels.TextLabel1 = ""
+   spIn.Labels.TextLabel2 = ""
+   spIn.Labels.GroupLabel = StringTable.ReadString(112786)
+   spIn.OutMsg = spIn.Labels.LabelT
+   spIn.Labels.LoadVariableInfo(0, 0, 0)
    Dim plotArray() As LegendStructures.PlotArrayType
    With _panelObjects(Cycle)
       spIn.PlotSubType = .PlotSubType

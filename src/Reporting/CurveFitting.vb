@@ -67,21 +67,21 @@ Namespace Reporting
                 plotParms.GroupName(group) = groupNames(group)
             Next group
 
-            plotParms.Labels.X = xLabel
-            plotParms.Labels.Y = yLabel
-            plotParms.Labels.Z = makeInfo.ZLab
-            plotParms.Labels.G = groupLabel
-            plotParms.Labels.T = plotParms.Labels.Y & StringTable.ReadString(566694) & plotParms.Labels.X
-            plotParms.Labels.T1 = ""
-            plotParms.Labels.T2 = makeInfo.Title2
-            plotParms.Labels.S = makeInfo.SLab
-            plotParms.Labels.M = makeInfo.MLab
-            plotParms.Labels.YVar = plotParms.Labels.Y
-            plotParms.Labels.XVar = plotParms.Labels.X
-            plotParms.Labels.SetVarNumbers(makeInfo.XVarNo, makeInfo.YVarNo, 0)
+            plotParms.Labels.LabelX = xLabel
+            plotParms.Labels.LabelY = yLabel
+            plotParms.Labels.LabelZ = makeInfo.ZLab
+            plotParms.Labels.GroupLabel = groupLabel
+            plotParms.Labels.LabelT = plotParms.Labels.LabelY & StringTable.ReadString(566694) & plotParms.Labels.LabelX
+            plotParms.Labels.TextLabel1 = ""
+            plotParms.Labels.TextLabel2 = makeInfo.Title2
+            plotParms.Labels.LabelS = makeInfo.SLab
+            plotParms.Labels.LabelM = makeInfo.MLab
+            plotParms.Labels.YVar = plotParms.Labels.LabelY
+            plotParms.Labels.XVar = plotParms.Labels.LabelX
+            plotParms.Labels.LoadVariableInfo(makeInfo.XVarNo, makeInfo.YVarNo, 0)
 
             plotParms.DataLabelVar = 0
-            plotParms.OutMsg = plotParms.Labels.T
+            plotParms.OutMsg = plotParms.Labels.LabelT
             plotParms.PlotSubType = panelObject.PlotSubType
             plotParms.ShowRadiusPct = panelObject.ShowRadiusPct
             plotParms.ShowAlpha = panelObject.ShowAlpha

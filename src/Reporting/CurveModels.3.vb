@@ -207,7 +207,7 @@ Namespace Reporting
             If Start3 = Start4 Then Start4 = Start3 + 10
 
 
-            Dt.ScatterParms.Labels.Clear()
+            Dt.ScatterParms.Labels.LoadLabels()
             ReDim Dt.XYData(Dt.ScatterParms.NumRows)
 
             ' The Y range is split into one band per group; 0..100 with 4 groups gives bands 25

@@ -22,7 +22,7 @@ Partial Module CurveModels
         ReDim plot.GridLine1(1)
         ReDim plot.GridLine2(1)
 
-        plot.Legend.AllocateArrays()
+        plot.Legend.InitializeMargins()
         plot.Labs.AllocateArrays()
         plot.PD.AllocateArrays()
         ' Upper bound 3 gives four entries each, indices 0 to 3, and all four are filled below.
@@ -154,20 +154,20 @@ Partial Module CurveModels
             plot.Legend.GroupOrder(groupIndex) = groupIndex
         Next groupIndex
         plot.Legend.NumGLab = plot.NumSyms
-        ReDim plot.Legend.GLab(plot.Legend.NumGLab)
+        ReDim plot.Legend.GroupLabels(plot.Legend.NumGLab)
         ' Unlike GroupOrder, this loop also configures element 0, so GLab ends with NumSyms + 1
         ' configured entries.
         For gLabIndex = 0 To plot.Legend.NumGLab
-            PlotRenderer3.ConfigureLegendGroup(1, gLabIndex, plot.Legend.GLab(gLabIndex))
+            PlotRenderer3.ConfigureLegendGroup(1, gLabIndex, plot.Legend.GroupLabels(gLabIndex))
         Next gLabIndex
 
         ' Writes GLab(1) to GLab(3), so NumGLab (taken from NumSyms, i.e. DefaultStartIndex) must
         ' be at least 3 for subtype 11, or this throws IndexOutOfRangeException. Subtype 11 is
         ' tested as a literal here, not through _PlotSubType.
         If subType = 11 Then
-            plot.Legend.GLab(1).TxT.Text = StringTable.ReadString(567550)
-            plot.Legend.GLab(2).TxT.Text = StringTable.ReadString(567567)
-            plot.Legend.GLab(3).TxT.Text = StringTable.ReadString(567592)
+            plot.Legend.GroupLabels(1).TxT.Text = StringTable.ReadString(567550)
+            plot.Legend.GroupLabels(2).TxT.Text = StringTable.ReadString(567567)
+            plot.Legend.GroupLabels(3).TxT.Text = StringTable.ReadString(567592)
         End If
 
         plot.Legend.GLabUseActualSymSize = 1
@@ -178,35 +178,35 @@ Partial Module CurveModels
         ' 17 is the last index, so TLab has 18 entries (0 to 17). Only 1 to 8 receive text below;
         ' the rest keep what ConfigureLegendGroup gave them.
         plot.Legend.NumTLab = 17
-        ReDim plot.Legend.TLab(plot.Legend.NumTLab)
+        ReDim plot.Legend.TextLabels(plot.Legend.NumTLab)
         For tLabIndex = 0 To plot.Legend.NumTLab
-            PlotRenderer3.ConfigureLegendGroup(2, tLabIndex, plot.Legend.TLab(tLabIndex))
+            PlotRenderer3.ConfigureLegendGroup(2, tLabIndex, plot.Legend.TextLabels(tLabIndex))
         Next tLabIndex
         plot.Legend.VLabColorSource = 0
         plot.Legend.VLabWidthSource = 0
         plot.Legend.NumVLab = 1
-        ReDim plot.Legend.VLab(plot.Legend.NumVLab)
+        ReDim plot.Legend.ValueLabels2(plot.Legend.NumVLab)
         For vLabIndex = 0 To plot.Legend.NumVLab
-            PlotRenderer3.ConfigureLegendGroup(3, vLabIndex, plot.Legend.VLab(vLabIndex))
+            PlotRenderer3.ConfigureLegendGroup(3, vLabIndex, plot.Legend.ValueLabels2(vLabIndex))
         Next vLabIndex
         plot.Legend.SLabColorSource = 0
         plot.Legend.SLabUseActualSymSize = 1
         plot.Legend.SLabDisplayAsSquares = 0
         plot.Legend.NumSLab = 1
-        ReDim plot.Legend.SLab(plot.Legend.NumSLab)
+        ReDim plot.Legend.SymbolLabels(plot.Legend.NumSLab)
         For sLabIndex = 0 To plot.Legend.NumSLab
-            PlotRenderer3.ConfigureLegendGroup(4, sLabIndex, plot.Legend.SLab(sLabIndex))
+            PlotRenderer3.ConfigureLegendGroup(4, sLabIndex, plot.Legend.SymbolLabels(sLabIndex))
         Next sLabIndex
         ' These texts are written after the loop that configures each TLab entry, so they are the
         ' last values set.
-        plot.Legend.TLab(1).TxT.Text = StringTable.ReadString(122350)
-        plot.Legend.TLab(2).TxT.Text = StringTable.ReadString(14010)
-        plot.Legend.TLab(3).TxT.Text = StringTable.ReadString(567495)
-        plot.Legend.TLab(4).TxT.Text = StringTable.ReadString(11812)
-        plot.Legend.TLab(5).TxT.Text = StringTable.ReadString(10785)
-        plot.Legend.TLab(6).TxT.Text = StringTable.ReadString(108328)
-        plot.Legend.TLab(7).TxT.Text = StringTable.ReadString(567452)
-        plot.Legend.TLab(8).TxT.Text = StringTable.ReadString(567463)
+        plot.Legend.TextLabels(1).TxT.Text = StringTable.ReadString(122350)
+        plot.Legend.TextLabels(2).TxT.Text = StringTable.ReadString(14010)
+        plot.Legend.TextLabels(3).TxT.Text = StringTable.ReadString(567495)
+        plot.Legend.TextLabels(4).TxT.Text = StringTable.ReadString(11812)
+        plot.Legend.TextLabels(5).TxT.Text = StringTable.ReadString(10785)
+        plot.Legend.TextLabels(6).TxT.Text = StringTable.ReadString(108328)
+        plot.Legend.TextLabels(7).TxT.Text = StringTable.ReadString(567452)
+        plot.Legend.TextLabels(8).TxT.Text = StringTable.ReadString(567463)
 
         ' Line is 1-based like GroupOrder: Line(0) is allocated but not configured by the loop.
         plot.NumLines = 1

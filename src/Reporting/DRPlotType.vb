@@ -38,7 +38,7 @@ Partial Module PlotTypes
 			' discarded.
 			ReDim GridLine1(1), GridLine2(1)
 
-			Legend.AllocateArrays()
+			Legend.InitializeMargins()
 			Labs.AllocateArrays()
 
 			PlotData.AllocateArrays()
@@ -212,10 +212,10 @@ Partial Module PlotTypes
 			Next i
 
 			Legend.NumGLab = NumSyms
-			ReDim Legend.GLab(Legend.NumGLab)
+			ReDim Legend.GroupLabels(Legend.NumGLab)
 			' Index 0 is included, so NumGLab + 1 entries are configured.
 			For j = 0 To Legend.NumGLab
-				PlotRenderer3.ConfigureLegendGroup(1, j, Legend.GLab(j))
+				PlotRenderer3.ConfigureLegendGroup(1, j, Legend.GroupLabels(j))
 			Next j
 
 			Legend.GLabUseActualSymSize = 1
@@ -227,18 +227,18 @@ Partial Module PlotTypes
 
 			' 19 gives TLab(0..19). Entries 1-19 receive their texts further down.
 			Legend.NumTLab = 19
-			ReDim Legend.TLab(Legend.NumTLab)
+			ReDim Legend.TextLabels(Legend.NumTLab)
 			For k = 0 To Legend.NumTLab
-				PlotRenderer3.ConfigureLegendGroup(2, k, Legend.TLab(k))
+				PlotRenderer3.ConfigureLegendGroup(2, k, Legend.TextLabels(k))
 			Next k
 
 			Legend.VLabColorSource = 0
 			Legend.VLabWidthSource = 0
 
 			Legend.NumVLab = 1
-			ReDim Legend.VLab(Legend.NumVLab)
+			ReDim Legend.ValueLabels2(Legend.NumVLab)
 			For hj = 0 To Legend.NumVLab
-				PlotRenderer3.ConfigureLegendGroup(3, hj, Legend.VLab(hj))
+				PlotRenderer3.ConfigureLegendGroup(3, hj, Legend.ValueLabels2(hj))
 			Next hj
 
 			Legend.SLabColorSource = 0
@@ -246,9 +246,9 @@ Partial Module PlotTypes
 			Legend.SLabDisplayAsSquares = 0
 
 			Legend.NumSLab = 1
-			ReDim Legend.SLab(Legend.NumSLab)
+			ReDim Legend.SymbolLabels(Legend.NumSLab)
 			For i = 0 To Legend.NumSLab
-				PlotRenderer3.ConfigureLegendGroup(4, i, Legend.SLab(i))
+				PlotRenderer3.ConfigureLegendGroup(4, i, Legend.SymbolLabels(i))
 			Next i
 
 			' These texts write into TLab entries created by the ReDim at 199. ReDim without
@@ -256,29 +256,29 @@ Partial Module PlotTypes
 			' 33 label TLab(1) "Linear Regression"; all other subtypes use "Regression Line".
 			' TLab(0) gets no text here.
 			If inputPlotSubType = 32 Or inputPlotSubType = 33 Then
-				Legend.TLab(1).TxT.Text = "Linear Regression"
+				Legend.TextLabels(1).TxT.Text = "Linear Regression"
 			Else
-				Legend.TLab(1).TxT.Text = "Regression Line"
+				Legend.TextLabels(1).TxT.Text = "Regression Line"
 			End If
 
-			Legend.TLab(2).TxT.Text = "Line of Agreement"
-			Legend.TLab(3).TxT.Text = "Offset Line"
-			Legend.TLab(4).TxT.Text = "Slope Line"
-			Legend.TLab(5).TxT.Text = "Linear Regression Line"
-			Legend.TLab(6).TxT.Text = "Robust Regression Line"
-			Legend.TLab(7).TxT.Text = "Orthogonal Regression Line"
-			Legend.TLab(8).TxT.Text = "Polynomial"
-			Legend.TLab(9).TxT.Text = "95% C.I. for Individuals"
-			Legend.TLab(10).TxT.Text = "95% Confidence Band"
-			Legend.TLab(11).TxT.Text = "Loess"
-			Legend.TLab(12).TxT.Text = "Spline"
-			Legend.TLab(13).TxT.Text = "Median Smooth"
-			Legend.TLab(14).TxT.Text = "Connecting Line"
-			Legend.TLab(15).TxT.Text = "Deming Regression"
-			Legend.TLab(16).TxT.Text = "Conf. Interval of Mean"
-			Legend.TLab(17).TxT.Text = "Conf. Interval of Best Fit"
-			Legend.TLab(18).TxT.Text = "95% Conf. Ellipse"
-			Legend.TLab(19).TxT.Text = "Mean & Limits of Agreement"
+			Legend.TextLabels(2).TxT.Text = "Line of Agreement"
+			Legend.TextLabels(3).TxT.Text = "Offset Line"
+			Legend.TextLabels(4).TxT.Text = "Slope Line"
+			Legend.TextLabels(5).TxT.Text = "Linear Regression Line"
+			Legend.TextLabels(6).TxT.Text = "Robust Regression Line"
+			Legend.TextLabels(7).TxT.Text = "Orthogonal Regression Line"
+			Legend.TextLabels(8).TxT.Text = "Polynomial"
+			Legend.TextLabels(9).TxT.Text = "95% C.I. for Individuals"
+			Legend.TextLabels(10).TxT.Text = "95% Confidence Band"
+			Legend.TextLabels(11).TxT.Text = "Loess"
+			Legend.TextLabels(12).TxT.Text = "Spline"
+			Legend.TextLabels(13).TxT.Text = "Median Smooth"
+			Legend.TextLabels(14).TxT.Text = "Connecting Line"
+			Legend.TextLabels(15).TxT.Text = "Deming Regression"
+			Legend.TextLabels(16).TxT.Text = "Conf. Interval of Mean"
+			Legend.TextLabels(17).TxT.Text = "Conf. Interval of Best Fit"
+			Legend.TextLabels(18).TxT.Text = "95% Conf. Ellipse"
+			Legend.TextLabels(19).TxT.Text = "Mean & Limits of Agreement"
 
 			' Line gets indices 0 and 1, but only Line(1) is configured. Line(0) stays at its
 			' default.

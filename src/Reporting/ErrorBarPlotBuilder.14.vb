@@ -90,34 +90,34 @@ Namespace Reporting
             ' Only GroupName(1) is filled, to match Group = 1 on every point.
             ReDim parms.GroupName(1)
             parms.GroupName(1) = StringTable.ReadString(121486)
-            parms.Labels.G = StringTable.ReadString(121486)
-            parms.Labels.T1 = ""
-            parms.Labels.T2 = ""
-            parms.Labels.SetVariableNumbers(0, 0, 0)
+            parms.Labels.GroupLabel = StringTable.ReadString(121486)
+            parms.Labels.TextLabel1 = ""
+            parms.Labels.TextLabel2 = ""
+            parms.Labels.LoadVariableInfo(0, 0, 0)
 
             Select Case plotKind
                 Case 4
                     parms.NumRows = Options.Nobs
                     parms.Labels.YVar = Options.Mdl.VLab(Options.YPos)
                     parms.Labels.XVar = StringTable.ReadString(931597) & parms.Labels.YVar & StringTable.ReadString(37224)
-                    parms.Labels.X = parms.Labels.XVar
-                    parms.Labels.Y = StringTable.ReadString(566612) & parms.Labels.YVar
-                    parms.Labels.T = parms.Labels.Y & StringTable.ReadString(566694) & parms.Labels.X
+                    parms.Labels.LabelX = parms.Labels.XVar
+                    parms.Labels.LabelY = StringTable.ReadString(566612) & parms.Labels.YVar
+                    parms.Labels.LabelT = parms.Labels.LabelY & StringTable.ReadString(566694) & parms.Labels.LabelX
                     parms.OutMsg = StringTable.ReadString(931610)
-                    parms.Labels.SetVariableNumbers(Options.Mdl.Vars(Options.YPos).Var.VarNo, 0, 0)
+                    parms.Labels.LoadVariableInfo(Options.Mdl.Vars(Options.YPos).Var.VarNo, 0, 0)
                 Case 5
                     parms.NumRows = Options.Nobs
                     parms.Labels.XVar = Options.Mdl.XLab(xIndex)
                     parms.Labels.YVar = Options.Mdl.VLab(Options.YPos)
-                    parms.Labels.X = parms.Labels.XVar
-                    parms.Labels.Y = StringTable.ReadString(566612) & parms.Labels.YVar
-                    parms.Labels.T = parms.Labels.Y & StringTable.ReadString(566694) & parms.Labels.X
+                    parms.Labels.LabelX = parms.Labels.XVar
+                    parms.Labels.LabelY = StringTable.ReadString(566612) & parms.Labels.YVar
+                    parms.Labels.LabelT = parms.Labels.LabelY & StringTable.ReadString(566694) & parms.Labels.LabelX
                     parms.OutMsg = StringTable.ReadString(931663)
                     ' The term's index is shifted by Intercept. A variable number is set only when
                     ' the term maps to exactly one variable, so multi-variable terms keep the
                     ' zeros set earlier.
                     If Options.Mdl.df(xIndex + Options.Mdl.Intercept).NumVars = 1 Then
-                        parms.Labels.SetVariableNumbers(Options.Mdl.Vars(Options.Mdl.df(xIndex + Options.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
+                        parms.Labels.LoadVariableInfo(Options.Mdl.Vars(Options.Mdl.df(xIndex + Options.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
                     End If
             End Select
 

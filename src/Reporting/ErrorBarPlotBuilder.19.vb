@@ -67,15 +67,15 @@ Partial Friend NotInheritable Class ErrorBarPlotBuilder
 		ReDim PlotData.SPL.GroupName(PlotData.SPL.NumGroups)  'note first is left blank
 		ReDim PlotData.SPL.Grp1Name(PlotData.SPL.NumGroups)
 		ReDim PlotData.SPL.Grp2Name(1)
-		PlotData.SPL.Labels.Y = Options.Mdl.VLab(Options.YPos)
-		PlotData.SPL.Labels.X = Sections2(0).SDS_F(2).FactorName
+		PlotData.SPL.Labels.LabelY = Options.Mdl.VLab(Options.YPos)
+		PlotData.SPL.Labels.LabelX = Sections2(0).SDS_F(2).FactorName
 		For i = 1 To Kind
 			PlotData.SPL.GroupName(i) = Sections2(0).SDS_F(2).FClevels(i).LevelInfo.Label
 			PlotData.SPL.Grp1Name(i) = PlotData.SPL.GroupName(i)
 		Next i
-		PlotData.SPL.Labels.T = PlotData.SPL.Labels.Y & LF2$ & PlotData.SPL.Labels.X
-		PlotData.SPL.Labels.YVar = PlotData.SPL.Labels.Y
-		PlotData.SPL.Labels.XVar = PlotData.SPL.Labels.X
+		PlotData.SPL.Labels.LabelT = PlotData.SPL.Labels.LabelY & LF2$ & PlotData.SPL.Labels.LabelX
+		PlotData.SPL.Labels.YVar = PlotData.SPL.Labels.LabelY
+		PlotData.SPL.Labels.XVar = PlotData.SPL.Labels.LabelX
 		PlotData.SPL.OutMsg = ""
 		PlotData.SPL.NumRows = 0
 		' The point count is the sum of group counts, e.g. groups of 3 and 5 give 8.

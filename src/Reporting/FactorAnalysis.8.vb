@@ -37,13 +37,13 @@ Namespace Reporting
             SpIn.Labels.XVar = LabelSuffix & Format(XVariable, "")
             SpIn.Labels.YVar = LabelPrefix & Format(YVariable, "")
             SpIn.DataLabelVar = 0
-            SpIn.Labels.X = SpIn.Labels.XVar
-            SpIn.Labels.Y = SpIn.Labels.YVar
-            SpIn.Labels.T = StringTable.ReadString(946401) & SpIn.Labels.Y & StringTable.ReadString(536181) & SpIn.Labels.X
-            SpIn.Labels.T1 = ""
-            SpIn.Labels.T2 = ""
-            SpIn.Labels.G = StringTable.ReadString(112786)
-            SpIn.OutMsg = StringTable.ReadString(566654) & SpIn.Labels.Y & StringTable.ReadString(536181) & SpIn.Labels.X
+            SpIn.Labels.LabelX = SpIn.Labels.XVar
+            SpIn.Labels.LabelY = SpIn.Labels.YVar
+            SpIn.Labels.LabelT = StringTable.ReadString(946401) & SpIn.Labels.LabelY & StringTable.ReadString(536181) & SpIn.Labels.LabelX
+            SpIn.Labels.TextLabel1 = ""
+            SpIn.Labels.TextLabel2 = ""
+            SpIn.Labels.GroupLabel = StringTable.ReadString(112786)
+            SpIn.OutMsg = StringTable.ReadString(566654) & SpIn.Labels.LabelY & StringTable.ReadString(536181) & SpIn.Labels.LabelX
 
             Dim PlotArray() As LegendStructures.PlotArrayType
             With PanelObjects(PanelIndex)

@@ -34,19 +34,19 @@ Partial Friend NotInheritable Class FitReport
 
         Inp.DontChangeModel = 1
 
-        Inp.Labels.X = Fit.FPT.LabX
-        Inp.Labels.Y = StringTable.ReadString(1106263) & Fit.FPT.LabTranY
-        Inp.Labels.T = Inp.Labels.Y & StringTable.ReadString(536181) & Inp.Labels.X
-        Inp.Labels.M = StringTable.ReadString(1106074) & _modelName & StringTable.ReadString(566560) & Fit.FPT.Mdl0
-        Inp.Labels.T1 = ""
-        Inp.Labels.T2 = ""
-        Inp.Labels.XVar = Inp.Labels.X
-        Inp.Labels.YVar = Inp.Labels.Y
-        Inp.Labels.G = ""
-        Inp.Labels.GV = ""
+        Inp.Labels.LabelX = Fit.FPT.LabX
+        Inp.Labels.LabelY = StringTable.ReadString(1106263) & Fit.FPT.LabTranY
+        Inp.Labels.LabelT = Inp.Labels.LabelY & StringTable.ReadString(536181) & Inp.Labels.LabelX
+        Inp.Labels.LabelM = StringTable.ReadString(1106074) & _modelName & StringTable.ReadString(566560) & Fit.FPT.Mdl0
+        Inp.Labels.TextLabel1 = ""
+        Inp.Labels.TextLabel2 = ""
+        Inp.Labels.XVar = Inp.Labels.LabelX
+        Inp.Labels.YVar = Inp.Labels.LabelY
+        Inp.Labels.GroupLabel = ""
+        Inp.Labels.GroupValue = ""
         Inp.GroupName(1) = ""
 
-        Inp.Labels.XFOver(Fit.XVar, 0, 0)
+        Inp.Labels.LoadVariableInfo(Fit.XVar, 0, 0)
 
 
         ReDim XP(Inp.NumRows)
@@ -116,23 +116,23 @@ BYE:
 
         Inp.DontChangeModel = 1
 
-        Inp.Labels.X = Fit.FPT.LabTranX
-        Inp.Labels.Y = StringTable.ReadString(566612) & Fit.FPT.LabTranY
-        Inp.Labels.XVar = Inp.Labels.X
-        Inp.Labels.YVar = Inp.Labels.Y
-        Inp.Labels.M = StringTable.ReadString(1106074) & _modelName & StringTable.ReadString(566560) & Fit.FPT.Mdl0
-        Inp.Labels.T1 = ""
-        Inp.Labels.T2 = ""
-        Inp.Labels.G = ""
-        Inp.Labels.GV = ""
+        Inp.Labels.LabelX = Fit.FPT.LabTranX
+        Inp.Labels.LabelY = StringTable.ReadString(566612) & Fit.FPT.LabTranY
+        Inp.Labels.XVar = Inp.Labels.LabelX
+        Inp.Labels.YVar = Inp.Labels.LabelY
+        Inp.Labels.LabelM = StringTable.ReadString(1106074) & _modelName & StringTable.ReadString(566560) & Fit.FPT.Mdl0
+        Inp.Labels.TextLabel1 = ""
+        Inp.Labels.TextLabel2 = ""
+        Inp.Labels.GroupLabel = ""
+        Inp.Labels.GroupValue = ""
         Inp.GroupName(1) = ""
 
-        Inp.Labels.T = Inp.Labels.Y & StringTable.ReadString(536181) & Inp.Labels.X
+        Inp.Labels.LabelT = Inp.Labels.LabelY & StringTable.ReadString(536181) & Inp.Labels.LabelX
 
         ' The X label override points at the X variable only for transform number 6. Otherwise
         ' index 0 is passed.
         Dim iX As Integer = If(Fit.FPT.XTransNo = 6, Fit.XVar, 0)
-        Inp.Labels.XFOver(iX, 0, 0)
+        Inp.Labels.LoadVariableInfo(iX, 0, 0)
 
 
         ReDim XP(Inp.NumRows)

@@ -36,18 +36,18 @@ Partial Friend NotInheritable Class FitReportWriter2
             ReDim Sp.GroupName(Sp.NumGroups)
             Sp.NumRows = Fit.FPT.NumObs
             Sp.DontChangeModel = 1
-            Sp.Labels.X = Fit.FPT.LabX
-            Sp.Labels.Y = StringTable.ReadString(1106263) & Fit.FPT.LabTranY
-            Sp.Labels.T = Sp.Labels.Y & StringTable.ReadString(536181) & Sp.Labels.X
-            Sp.Labels.M = StringTable.ReadString(1106074) & _errorText & StringTable.ReadString(566560) & Fit.FPT.Mdl0
-            Sp.Labels.T1 = ""
-            Sp.Labels.T2 = ""
-            Sp.Labels.XVar = Sp.Labels.X
-            Sp.Labels.YVar = Sp.Labels.Y
-            Sp.Labels.G = ""
-            Sp.Labels.GV = ""
+            Sp.Labels.LabelX = Fit.FPT.LabX
+            Sp.Labels.LabelY = StringTable.ReadString(1106263) & Fit.FPT.LabTranY
+            Sp.Labels.LabelT = Sp.Labels.LabelY & StringTable.ReadString(536181) & Sp.Labels.LabelX
+            Sp.Labels.LabelM = StringTable.ReadString(1106074) & _errorText & StringTable.ReadString(566560) & Fit.FPT.Mdl0
+            Sp.Labels.TextLabel1 = ""
+            Sp.Labels.TextLabel2 = ""
+            Sp.Labels.XVar = Sp.Labels.LabelX
+            Sp.Labels.YVar = Sp.Labels.LabelY
+            Sp.Labels.GroupLabel = ""
+            Sp.Labels.GroupValue = ""
             Sp.GroupName(1) = ""
-            Sp.Labels.SetVariables(Fit.XVar, 0, 0)
+            Sp.Labels.LoadVariableInfo(Fit.XVar, 0, 0)
             ' PlotArray is filled from index 1 and slot 0 is unused. NumRows is trimmed to the
             ' filled count after the loop.
             ReDim PlotArray(Sp.NumRows)
@@ -108,22 +108,22 @@ Partial Friend NotInheritable Class FitReportWriter2
         ReDim Sp.GroupName(Sp.NumGroups)
         Sp.NumRows = Fit.FPT.NumObs
         Sp.DontChangeModel = 1
-        Sp.Labels.X = Fit.FPT.LabTranX
-        Sp.Labels.Y = StringTable.ReadString(566612) & Fit.FPT.LabTranY
-        Sp.Labels.XVar = Sp.Labels.X
-        Sp.Labels.YVar = Sp.Labels.Y
-        Sp.Labels.M = StringTable.ReadString(1106074) & _errorText & StringTable.ReadString(566560) & Fit.FPT.Mdl0
-        Sp.Labels.T1 = ""
-        Sp.Labels.T2 = ""
-        Sp.Labels.G = ""
-        Sp.Labels.GV = ""
+        Sp.Labels.LabelX = Fit.FPT.LabTranX
+        Sp.Labels.LabelY = StringTable.ReadString(566612) & Fit.FPT.LabTranY
+        Sp.Labels.XVar = Sp.Labels.LabelX
+        Sp.Labels.YVar = Sp.Labels.LabelY
+        Sp.Labels.LabelM = StringTable.ReadString(1106074) & _errorText & StringTable.ReadString(566560) & Fit.FPT.Mdl0
+        Sp.Labels.TextLabel1 = ""
+        Sp.Labels.TextLabel2 = ""
+        Sp.Labels.GroupLabel = ""
+        Sp.Labels.GroupValue = ""
         Sp.GroupName(1) = ""
-        Sp.Labels.T = Sp.Labels.Y & StringTable.ReadString(536181) & Sp.Labels.X
+        Sp.Labels.LabelT = Sp.Labels.LabelY & StringTable.ReadString(536181) & Sp.Labels.LabelX
         Dim XVarNo As Integer = 0
         ' The X variable's labels are attached only when XTransNo is 6. Any other transform passes
         ' 0.
         If Fit.FPT.XTransNo = 6 Then XVarNo = Fit.XVar
-        Sp.Labels.SetVariables(XVarNo, 0, 0)
+        Sp.Labels.LoadVariableInfo(XVarNo, 0, 0)
         Dim PlotArray() As LegendStructures.PlotArrayType
         ReDim PlotArray(Sp.NumRows)
         NumPoints = 0

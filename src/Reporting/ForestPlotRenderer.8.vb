@@ -62,7 +62,7 @@ Partial Module ForestPlotRenderer
             ' Legend, Labs, PlotData and Meta are reset before their fields are assigned below.
             ' Any field set before its reset may be overwritten by it.
             With Legend
-                .Reset()
+                .InitializeMargins()
             End With
 
             With Labs
@@ -251,10 +251,10 @@ Partial Module ForestPlotRenderer
                     .GroupOrder(i) = i
                 Next i
                 .NumGLab = NumSyms
-                ReDim .GLab(.NumGLab)
+                ReDim .GroupLabels(.NumGLab)
 
                 For i = 0 To .NumGLab
-                    PlotRenderer3.ConfigureLegendGroup(1, i, .GLab(i))
+                    PlotRenderer3.ConfigureLegendGroup(1, i, .GroupLabels(i))
                 Next i
 
                 .GLabUseActualSymSize = 1
@@ -268,45 +268,45 @@ Partial Module ForestPlotRenderer
                 ' TLab(8) otherwise. The array size chosen here must cover those indices. Entry 0
                 ' is configured but gets no text.
                 .NumTLab = CellClassifier.ChooseByFlag(NumFactors, 4, 8)
-                ReDim .TLab(.NumTLab)
+                ReDim .TextLabels(.NumTLab)
 
                 For i = 0 To .NumTLab
-                    PlotRenderer3.ConfigureLegendGroup(2, i, .TLab(i))
+                    PlotRenderer3.ConfigureLegendGroup(2, i, .TextLabels(i))
                 Next i
 
                 If NumFactors = 1 Then
-                    .TLab(1).TxT.Text = StringTable.ReadString(565718)
-                    .TLab(2).TxT.Text = StringTable.ReadString(108694)
-                    .TLab(3).TxT.Text = StringTable.ReadString(565741)
-                    .TLab(4).TxT.Text = StringTable.ReadString(108516)
+                    .TextLabels(1).TxT.Text = StringTable.ReadString(565718)
+                    .TextLabels(2).TxT.Text = StringTable.ReadString(108694)
+                    .TextLabels(3).TxT.Text = StringTable.ReadString(565741)
+                    .TextLabels(4).TxT.Text = StringTable.ReadString(108516)
                 Else
-                    .TLab(1).TxT.Text = StringTable.ReadString(565718)
-                    .TLab(2).TxT.Text = StringTable.ReadString(108694)
-                    .TLab(3).TxT.Text = StringTable.ReadString(565741)
-                    .TLab(4).TxT.Text = StringTable.ReadString(565718)
-                    .TLab(5).TxT.Text = StringTable.ReadString(108694)
-                    .TLab(6).TxT.Text = StringTable.ReadString(565741)
+                    .TextLabels(1).TxT.Text = StringTable.ReadString(565718)
+                    .TextLabels(2).TxT.Text = StringTable.ReadString(108694)
+                    .TextLabels(3).TxT.Text = StringTable.ReadString(565741)
+                    .TextLabels(4).TxT.Text = StringTable.ReadString(565718)
+                    .TextLabels(5).TxT.Text = StringTable.ReadString(108694)
+                    .TextLabels(6).TxT.Text = StringTable.ReadString(565741)
 
-                    .TLab(7).TxT.Text = StringTable.ReadString(108516)
-                    .TLab(8).TxT.Text = StringTable.ReadString(108516)
+                    .TextLabels(7).TxT.Text = StringTable.ReadString(108516)
+                    .TextLabels(8).TxT.Text = StringTable.ReadString(108516)
                 End If
 
                 .VLabColorSource = 0
                 .VLabWidthSource = 0
                 .NumVLab = 1
-                ReDim .VLab(.NumVLab)
+                ReDim .ValueLabels2(.NumVLab)
                 For i = 0 To .NumVLab
-                    PlotRenderer3.ConfigureLegendGroup(3, i, .VLab(i))
+                    PlotRenderer3.ConfigureLegendGroup(3, i, .ValueLabels2(i))
                 Next i
 
                 .SLabColorSource = 0
                 .SLabUseActualSymSize = 1
                 .SLabDisplayAsSquares = 0
                 .NumSLab = 1
-                ReDim .SLab(.NumSLab)
+                ReDim .SymbolLabels(.NumSLab)
 
                 For i = 0 To .NumSLab
-                    PlotRenderer3.ConfigureLegendGroup(4, i, .SLab(i))
+                    PlotRenderer3.ConfigureLegendGroup(4, i, .SymbolLabels(i))
                 Next i
             End With
 

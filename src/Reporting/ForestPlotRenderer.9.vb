@@ -27,7 +27,7 @@ Partial Module ForestPlotRenderer
                 PlotRenderer3.ResetAxisParams(3, Axis)
                 ReDim GridLine1(1)
                 ReDim GridLine2(1)
-                Legend.Init()
+                Legend.InitializeMargins()
                 Labs.Init()
                 PlotData.Init()
                 Meta.Init()
@@ -75,7 +75,7 @@ Partial Module ForestPlotRenderer
                 ' ahead of the legend field.
                 CT = CellClassifier.ChooseByFlag(NumFactors, 3, 2)
 
-                K += 1 : Legend.AddFromClient(CT, AR(K), 17)
+                K += 1 : Legend.LoadLegend(CT, AR(K), 17)
 
                 K += 1 : Meta.AddFromClient(AR(K))
 
@@ -174,7 +174,7 @@ Partial Module ForestPlotRenderer
             Serialize &= Sep & GridLine2(0).Serialize
             Serialize &= Sep & GridLine2(1).Serialize
             Serialize &= Sep & Labs.GetToClient
-            Serialize &= Sep & Legend.GetToClient
+            Serialize &= Sep & Legend.ToFingerprint
             Serialize &= Sep & Meta.GetToClient
             For I = 0 To NumOrder
                 Serialize &= Sep & Order(I).ToString

@@ -139,7 +139,7 @@ Friend Function Serialize() As String
     w = w & a & GridLine2(0).Serialize
     w = w & a & GridLine2(1).Serialize
     w = w & a & Labs.SerializeFourTitles
-    w = w & a & Legend.Serialize
+    w = w & a & Legend.ToFingerprint
     w = w & a & LegendLabelsOut.Serialize
     w = w & a & LegendLabelsValues.Serialize
     w = w & a & LegendLabelsPercents.Serialize

@@ -44,11 +44,11 @@ Module GroupSequentialPlotSetup
         Else
             PlotIn.SPL.Labels.YVar = StringTable.ReadString(567907)
         End If
-        PlotIn.SPL.Labels.T = StringTable.ReadString(567922)
+        PlotIn.SPL.Labels.LabelT = StringTable.ReadString(567922)
         PlotIn.SPL.DataLabelVar = 0
-        PlotIn.SPL.Labels.Y = PlotIn.SPL.Labels.YVar
-        PlotIn.SPL.Labels.T1 = ""
-        PlotIn.SPL.OutMsg = PlotIn.SPL.Labels.T
+        PlotIn.SPL.Labels.LabelY = PlotIn.SPL.Labels.YVar
+        PlotIn.SPL.Labels.TextLabel1 = ""
+        PlotIn.SPL.OutMsg = PlotIn.SPL.Labels.LabelT
         Design = PlotIn.SPL.GSParms.GSDesign
         Hypothesis = PlotIn.SPL.GSParms.AlternativeHypo
         ' These two flags must be set before BuildActiveLabels, which reads them. It tests them as
@@ -164,7 +164,7 @@ Module GroupSequentialPlotSetup
                 PlotIn.SPL.Labels.XVar = StringTable.ReadString(193483)
         End Select
         ' Labels.X is copied after the Select so it takes the label the matching case chose.
-        PlotIn.SPL.Labels.X = PlotIn.SPL.Labels.XVar
+        PlotIn.SPL.Labels.LabelX = PlotIn.SPL.Labels.XVar
 
         ' Info equals Look divided by 5, and N equals 50 times Look, so Info is N / 250. At look 3
         ' that gives Info 0.6 and N 150.
@@ -2140,7 +2140,7 @@ Module GroupSequentialPlotSetup
             SerializeToString = SerializeToString & Sep & Me.GridLine2(1).Serialize()
 
             SerializeToString = SerializeToString & Sep & Me.Labs.SerializeFourTitles()
-            SerializeToString = SerializeToString & Sep & Me.Legend.Serialize()
+            SerializeToString = SerializeToString & Sep & Me.Legend.ToFingerprint()
             ' The bound is written before its values because the reader sizes BndOrder from it.
             SerializeToString = SerializeToString & Sep & Me.NumBndOrder.ToString()
             For I = 0 To Me.NumBndOrder

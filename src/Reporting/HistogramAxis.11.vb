@@ -84,7 +84,7 @@ Partial Module HistogramAxis
             i = i + 1 : GridLine2(0).Parse(Tokens(i))
             i = i + 1 : GridLine2(1).Parse(Tokens(i))
             i = i + 1 : Labs.ParseFourTitles(Tokens(i))
-            i = i + 1 : Legend.ParseLegend(Tokens(i))
+            i = i + 1 : Legend.LoadLegend(3, Tokens(i))
             i = i + 1 : MeanLineHort.ParseLineFill(Tokens(i))
             i = i + 1 : Meta.Deserialize(Tokens(i))
             i = i + 1 : Normal.ParseLineFill(Tokens(i))

@@ -272,20 +272,20 @@ Partial Module HistogramAxis
 							Case 0 'Frequency
 								' The y label is set before the template filling below, so labels
 								' that refer to it pick up the new text.
-								SC.ScatterParms.Labels.Y = StringTable.ReadString(568275)
+								SC.ScatterParms.Labels.LabelY = StringTable.ReadString(568275)
 							Case 1 ' Percentage
-								SC.ScatterParms.Labels.Y = StringTable.ReadString(568294)
+								SC.ScatterParms.Labels.LabelY = StringTable.ReadString(568294)
 							Case 2 ' Proportion since scale = 2
-								SC.ScatterParms.Labels.Y = StringTable.ReadString(568353)
+								SC.ScatterParms.Labels.LabelY = StringTable.ReadString(568353)
 						End Select
 					Case 1
 						Select Case Histo.HistoParameters.HistoScale
 							Case 0 'Frequency
-								SC.ScatterParms.Labels.Y = StringTable.ReadString(568406)
+								SC.ScatterParms.Labels.LabelY = StringTable.ReadString(568406)
 							Case 1 ' Percentage
-								SC.ScatterParms.Labels.Y = StringTable.ReadString(568447)
+								SC.ScatterParms.Labels.LabelY = StringTable.ReadString(568447)
 							Case 2 ' Proportion since scale = 2
-								SC.ScatterParms.Labels.Y = StringTable.ReadString(568528)
+								SC.ScatterParms.Labels.LabelY = StringTable.ReadString(568528)
 						End Select
 				End Select
 

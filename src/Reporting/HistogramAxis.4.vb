@@ -312,8 +312,8 @@ Partial Module HistogramAxis
       plotIn.ScatterParms.NumGroups = limits.NumGroups
       ' For example, 3 groups of 20 points give 60 rows.
       plotIn.ScatterParms.NumRows = limits.NumGroups * limits.NumPointsPerGroup
-      plotIn.ScatterParms.Labels.Reset()
-      plotIn.ScatterParms.Labels.T = StringTable.ReadString(39448)
+      plotIn.ScatterParms.Labels.LoadLabels()
+      plotIn.ScatterParms.Labels.LabelT = StringTable.ReadString(39448)
 
       ' Rows are filled from index 1, because m is incremented before first use, so index 0 stays
       ' unused.

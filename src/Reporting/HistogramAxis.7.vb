@@ -57,7 +57,7 @@ Namespace Reporting
             k = LabType + 1
             ColumnId = 0
 
-            With TemplateOption.Legend.TLab(k)
+            With TemplateOption.Legend.TextLabels(k)
                 'does the text label  have any attributes that match the main line or fill color
                 If (.Show <> OffOn.Off) And (LineF.ActiveLine <> OffOn.Off Or LineF.ActiveFill <> OffOn.Off) Then
                     'If the label is to be drawn then save the coordinates

@@ -208,7 +208,7 @@ Partial Friend Module KMPlotFileModule
             SaveToText &= OutDelim & GridLine2(0).Serialize
             SaveToText &= OutDelim & GridLine2(1).Serialize
             SaveToText &= OutDelim & Labs.SerializeFourTitles
-            SaveToText &= OutDelim & Legend.Serialize
+            SaveToText &= OutDelim & Legend.ToFingerprint
             SaveToText &= OutDelim & CInt(LegendLineSymSource).ToString
             SaveToText &= OutDelim & Meta.Serialize
             ' Display-order edits live in SubOrder, so they are copied back into Order at their

@@ -44,7 +44,7 @@ Partial Module KMPlotFileModule
             e.SPL.GroupName(j) = StringTable.ReadString(62041) & j.ToString
         Next
 
-        e.SPL.Labels.Initialize()
+        e.SPL.Labels.LoadLabels()
 
         Dim p As Integer
         ' These are scratch values reused across steps. datadiff is an offset in the

@@ -399,14 +399,14 @@ Partial Module KMPlotFileModule
             groupCount = SpecialFunctions.Minimum(numGroups, GlobalSettings.DefaultStartIndex)
             lastShown = 0
             For index = 1 To groupCount
-                If Not legend.GLab(index).Show = 0 And legend.GLab(index).ShowGroup = True Then
+                If Not legend.GroupLabels(index).Show = 0 And legend.GroupLabels(index).ShowGroup = True Then
                     lastShown = index
                 End If
             Next
             firstShown = 0
 
             For searchIndex = 1 To groupCount
-                If Not legend.GLab(searchIndex).Show = 0 And legend.GLab(searchIndex).ShowGroup = True Then
+                If Not legend.GroupLabels(searchIndex).Show = 0 And legend.GroupLabels(searchIndex).ShowGroup = True Then
                     firstShown = searchIndex
                     Exit For
                 End If
@@ -419,15 +419,15 @@ Partial Module KMPlotFileModule
                 ' GroupOrder can list ids above the current group count, and those are skipped.
                 ' Hidden groups are skipped too, and all groups are skipped when ShowGroups is not
                 ' 1.
-                If Not legend.GLab(groupId).Show = 0 And legend.GLab(groupId).ShowGroup = True And legend.ShowGroups = 1 And groupId <= numGroups Then
+                If Not legend.GroupLabels(groupId).Show = 0 And legend.GroupLabels(groupId).ShowGroup = True And legend.ShowGroups = 1 And groupId <= numGroups Then
                     lineFormat = AxisHelper.GetLineFormat(groupId, lines)
                     ' When symbols has no groups, symbol keeps its default value.
                     If symbols.NumGroups > 0 Then symbol = AxisHelper.FormatSymbol(groupId, symbols, lines)
                     Dim labelText As String
-                    If legend.GLab(groupId).CustomLabel = 0 Then
+                    If legend.GroupLabels(groupId).CustomLabel = 0 Then
                         labelText = lineFormat.Text
                     Else
-                        labelText = legend.GLab(groupId).TxT.Text
+                        labelText = legend.GroupLabels(groupId).TxT.Text
                     End If
                     isFirst = False
                     isLast = False
@@ -444,12 +444,12 @@ Partial Module KMPlotFileModule
         Dim entryIndex As Integer = 0
         entryIndex = 0
 
-        If Not legend.TLab(labelIndex).Show = 0 And Not lineType.Active = 0 Then
+        If Not legend.TextLabels(labelIndex).Show = 0 And Not lineType.Active = 0 Then
 
             Dim lineFormat, groupFormat As LineStructure
             ' ShowByGroups 0 draws one entry from the group 1 format, and 1 draws one entry per
             ' visible group. Any other value draws nothing.
-            Select Case legend.TLab(labelIndex).ShowByGroups
+            Select Case legend.TextLabels(labelIndex).ShowByGroups
                 Case 0
                     lineFormat = AxisHelper.ResolveLineFormat(1, lineType.Line, plotLines, baseLines)
 
@@ -551,12 +551,12 @@ Partial Module KMPlotFileModule
         plot.AtRiskTable.Table.EntryId = 0
         For position As Integer = 1 To plot.AtRiskTable.Table.NumGLab
             Dim groupId As Integer = plot.AtRiskTable.Table.GroupOrder(position)
-            If plot.AtRiskTable.Table.GLab(groupId).Show <> 0 And plot.AtRiskTable.Table.GLab(groupId).ShowGroup = True And plot.AtRiskTable.Table.ShowGroups = 1 Then
+            If plot.AtRiskTable.Table.GroupLabels(groupId).Show <> 0 And plot.AtRiskTable.Table.GroupLabels(groupId).ShowGroup = True And plot.AtRiskTable.Table.ShowGroups = 1 Then
                 ' The cell style is built in layers, each overriding the last: GLab(0) text,
                 ' GValues(0) style, alignment from VertSpacingType, colour from GValueColorSource,
                 ' then a group's custom font, then a group's custom layout. Moving a step changes
                 ' which setting wins.
-                textLine = CType(plot.AtRiskTable.Table.GLab(0).TxT.Clone, TextLineStructure)
+                textLine = CType(plot.AtRiskTable.Table.GroupLabels(0).TxT.Clone, TextLineStructure)
                 AxisScaling.CopyTextLineStyle(plot.AtRiskTable.GValues(0).TxT, textLine)
                 ' VertSpacingType 0 sets VertAlign(0) to 1 and 1 sets it to 0. Other values keep
                 ' the alignment already set.
@@ -571,17 +571,17 @@ Partial Module KMPlotFileModule
                 ' uses the GLab(0) colour. Other values keep the colour already set.
                 Select Case plot.AtRiskTable.GValueColorSource
                     Case 0
-                        textLine.Color = plot.AtRiskTable.Table.GLab(0).TxT.Color
+                        textLine.Color = plot.AtRiskTable.Table.GroupLabels(0).TxT.Color
                     Case 1
                         lineFormat = AxisHelper.GetLineFormat(groupId, plot.PlotLines(1).PlotLine.Line)
                         textLine.Color = AxisScaling.GetFillArgb(lineFormat.Fill)
                         textLine.Transparency = lineFormat.Transparency
                 End Select
 
-                If plot.AtRiskTable.Table.GLab(groupId).CustomFont <> 0 Then
-                    textLine.Font = plot.AtRiskTable.Table.GLab(groupId).TxT.Font
-                    textLine.Color = plot.AtRiskTable.Table.GLab(groupId).TxT.Color
-                    textLine.Transparency = plot.AtRiskTable.Table.GLab(groupId).TxT.Transparency
+                If plot.AtRiskTable.Table.GroupLabels(groupId).CustomFont <> 0 Then
+                    textLine.Font = plot.AtRiskTable.Table.GroupLabels(groupId).TxT.Font
+                    textLine.Color = plot.AtRiskTable.Table.GroupLabels(groupId).TxT.Color
+                    textLine.Transparency = plot.AtRiskTable.Table.GroupLabels(groupId).TxT.Transparency
                 End If
 
                 If plot.AtRiskTable.GValues(groupId).CustomLayout <> 0 Then

@@ -209,7 +209,7 @@ Partial Module KMPlotFileModule
 			LabelSetup.ApplyDefaultTitles(Labs)
 
 			'legend
-			Dim DotLines As Object = Legend.Setup(HasLegend, NumGroupLines)
+			Dim DotLines As Object = Legend.defaults(HasLegend, NumGroupLines)
 			' This is the default symbol source. The confidence-band, shading and highlight
 			' branches below switch it to CustomScale.
 			LegendLineSymSource = LegendSymbolSource.LinearScale
@@ -434,8 +434,8 @@ Partial Module KMPlotFileModule
 							.Text = ""
 							.Active = 0
 						End With
-						Legend.TLab(1).TxT.Text = ResourceStrings.GetString(569430)
-						Legend.TLab(2).TxT.Text = ResourceStrings.GetString(569430)
+						Legend.TextLabels(1).TxT.Text = ResourceStrings.GetString(569430)
+						Legend.TextLabels(2).TxT.Text = ResourceStrings.GetString(569430)
 					End If
 					LegendLineSymSource = LegendSymbolSource.CustomScale
 				Case PlotKind.HighlightElement

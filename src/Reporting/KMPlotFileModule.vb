@@ -338,7 +338,7 @@ Namespace Reporting
                     If plot.HasAtRiskTable Then
                         ' Labels.C is set before the at-risk table labels are filled, because
                         ' those fills receive inData.SPL.
-                        inData.SPL.Labels.C = GetAtRiskContentsLabel(plot.AtRiskTable.TableContents, inData.SPL.GraphicsInitType)
+                        inData.SPL.Labels.CaptionLabel = GetAtRiskContentsLabel(plot.AtRiskTable.TableContents, inData.SPL.GraphicsInitType)
                         PlotRenderer3.FillTemplateText(plot.AtRiskTable.Table.Label, inData.SPL)
                         PlotRenderer3.FillTemplateText(plot.AtRiskTable.Table.Label2, inData.SPL)
                         For k = 1 To plot.AtRiskTable.Table.NumGLab

@@ -81,7 +81,7 @@ Partial Module LegendDrawing
       OutString = OutString & D & Grid50.Serialize
       OutString = OutString & D & Grid25.Serialize
       OutString = OutString & D & Labs.SerializeFourTitles
-      OutString = OutString & D & Legend.Serialize
+      OutString = OutString & D & Legend.ToFingerprint
       OutString = OutString & D & LegendBP.Serialize
       OutString = OutString & D & MedianLine.Serialize
       OutString = OutString & D & MedianSymbols.Serialize

@@ -13,7 +13,7 @@ Partial Friend Module LegendDrawing
         Dim Ptr1 As Integer
         Dim AxisParms As LegendStructures.AxisParmsType
 
-        PC.SPL.Labels.Clear()
+        PC.SPL.Labels.LoadLabels()
 
         xmin = 3
         xmax = 118

@@ -46,7 +46,7 @@ Partial Module LegendDrawing
 		
 		For ii = 1 To Legend.NumGLab
             Group = Legend.GroupOrder(ii)
-            With Legend.GLab(Group)
+            With Legend.GroupLabels(Group)
                 EntryCounterGroup = 0
                 ' Hidden groups and groups above Groups are skipped without taking an EntryId.
                 ' This keeps Entry slots aligned across passes only while the same groups stay
@@ -65,16 +65,16 @@ Partial Module LegendDrawing
                         SymAdjacent.FillTransparency = .Transparency
                     End With
                     If Kind = 1 Then
-                        LegendLayout.AddLegendSection(EntryCounterGroup, Legend.GLab(Group).NewColumn, Legend)
+                        LegendLayout.AddLegendSection(EntryCounterGroup, Legend.GroupLabels(Group).NewColumn, Legend)
                     End If
                     If .CustomTitle = 1 Then
                         TitleAll = .Title.Clone
                     End If
                     If .CustomFont = 0 Then
-                        TxTEntries = Legend.GLab(0).TxT.Clone
+                        TxTEntries = Legend.GroupLabels(0).TxT.Clone
                         Select Case Legend.GLabColorSource
                             Case 0
-                                TxTEntries.Color = Legend.GLab(0).TxT.Color
+                                TxTEntries.Color = Legend.GroupLabels(0).TxT.Color
                             Case 1
                                 TxTEntries.Color = AxisScaling.GetFillArgb(FillFormatEntries.Fill)
                                 TxTEntries.Transparency = Sym.FillTransparency
@@ -88,7 +88,7 @@ Partial Module LegendDrawing
                     ' Layout style is chosen apart from the font, so a group can keep the shared
                     ' font with its own layout, or the reverse.
                     If .CustomLayout = 0 Then
-                        AxisScaling.CopyTextLineStyle(Legend.GLab(0).TxT, TxTEntries)
+                        AxisScaling.CopyTextLineStyle(Legend.GroupLabels(0).TxT, TxTEntries)
                     Else
                         AxisScaling.CopyTextLineStyle(.TxT, TxTEntries)
                     End If
@@ -101,7 +101,7 @@ Partial Module LegendDrawing
                             TxTEntries.Text = GroupLabel(Group) & StrDup(23, " ")
                         End If
                     Else
-                        TxTEntries.Text = Legend.GLab(Group).TxT.Text
+                        TxTEntries.Text = Legend.GroupLabels(Group).TxT.Text
                     End If
                     ' EntryId grows by one per shown group in every pass. Each pass must start it
                     ' from the same value to reach the same Entry slots.
@@ -122,7 +122,7 @@ Partial Module LegendDrawing
                             W = .TWidth : S = .THeight
                             ' Symbol sizes are percentages, e.g. SymbolSize 150 gives a factor of
                             ' 1.5.
-                            SymOff = Legend.GLab(0).SymbolSize * 0.01
+                            SymOff = Legend.GroupLabels(0).SymbolSize * 0.01
                             If (.CustomSize = 0) Then
                                 GSt = 1
                             Else
@@ -195,7 +195,7 @@ Partial Module LegendDrawing
                     If TLv < Legend.EntryId Then ReDim Preserve Legend.Entry(Legend.EntryId + 10)
                     Select Case Kind
                         Case 1
-                            If Legend.GLab(Group).ShowVertSpace <> 0 Then Legend.Entry(Legend.EntryId).VerticalSpace = Legend.GLab(Group).VerticalSpace
+                            If Legend.GroupLabels(Group).ShowVertSpace <> 0 Then Legend.Entry(Legend.EntryId).VerticalSpace = Legend.GroupLabels(Group).VerticalSpace
                         Case 2
                             With Legend.Entry(Legend.EntryId)
                                 ' Holds the start position for now. After VertPosition advances,
@@ -210,7 +210,7 @@ Partial Module LegendDrawing
                                     Case Else
                                         .WidthSymbol = Sym.Radius * 2.8 + Sym.BorderWidth
                                 End Select
-                                If Legend.GLab(Group).ShowVertSpace <> 0 Then .VerticalSpace = Legend.GLab(Group).VerticalSpace
+                                If Legend.GroupLabels(Group).ShowVertSpace <> 0 Then .VerticalSpace = Legend.GroupLabels(Group).VerticalSpace
                             End With
                         Case 3
                             ' In Orientation 1 the symbol area uses the entry's recorded MaxHeight
@@ -222,7 +222,7 @@ Partial Module LegendDrawing
                                 MaxSymHeight = H
                             End If
                             EntryTop = Legend.Top + Legend.MarginInside(2) + Legend.THeightTitle + Legend.SpacingBefore + Legend.Entry(Legend.EntryId).Vert
-                            If Legend.GLab(Group).CustomTitle = 1 Then
+                            If Legend.GroupLabels(Group).CustomTitle = 1 Then
                                 B1 = Legend.Entry(Legend.EntryId).WidthEntry
                                 A1 = Legend.Left + Legend.MarginInside(0) + Legend.Entry(Legend.EntryId).HortSymbol
                                 PlotFormFactory.DrawText(TitleAll, B1, TitleHeightAll, A1, EntryTop, 1, Graphic)
@@ -279,7 +279,7 @@ Partial Module LegendDrawing
                     ' one.
                     Legend.VertPosition = Legend.VertPosition + (Legend.SpacingBefore + Legend.SpacingAfter)
                     If Legend.Orientation = 0 Then
-                        If Legend.GLab(Group).ShowVertSpace <> 0 Then Legend.VertPosition = Legend.VertPosition + Legend.GLab(Group).VerticalSpace
+                        If Legend.GroupLabels(Group).ShowVertSpace <> 0 Then Legend.VertPosition = Legend.VertPosition + Legend.GroupLabels(Group).VerticalSpace
                     End If
                     Select Case Kind
                         Case 3

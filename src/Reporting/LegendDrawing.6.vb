@@ -79,17 +79,17 @@ Partial Module LegendDrawing
             i = 0
             ' With And both sides are evaluated, so intLineType(n) must exist even for labels that
             ' are hidden.
-            If BPStruct.Legend.TLab(n).Show <> 0 And intLineType(n).Active <> 0 Then
+            If BPStruct.Legend.TextLabels(n).Show <> 0 And intLineType(n).Active <> 0 Then
 
                 ' Group index and width changes below are written to this clone, not to the Box
                 ' settings.
                 ThisLine = CType(intLineType(n).Clone, LineType)
 
-                If BPStruct.Legend.TLab(n).CustomTitle = 1 Then
-                    TitleStruct = CType(BPStruct.Legend.TLab(n).Title.Clone, TextLineStructure)
+                If BPStruct.Legend.TextLabels(n).CustomTitle = 1 Then
+                    TitleStruct = CType(BPStruct.Legend.TextLabels(n).Title.Clone, TextLineStructure)
                 End If
 
-                Select Case BPStruct.Legend.TLab(n).ShowByGroups
+                Select Case BPStruct.Legend.TextLabels(n).ShowByGroups
 
                     Case 0
 

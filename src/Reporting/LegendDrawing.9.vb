@@ -35,7 +35,7 @@ Partial Module LegendDrawing
             ReDim GridLine2(1)
             ReDim Box.Side(1)
 
-            Call Legend.Reset()
+            Call Legend.InitializeMargins()
             Call Labs.Reset()
             Call PlotData.Reset()
             Call Meta.Reset()
@@ -453,9 +453,9 @@ Partial Module LegendDrawing
             Next
             ' Unlike GroupOrder, the GLab loop starts at 0, so NumSyms + 1 entries are configured.
             Legend.NumGLab = NumSyms
-            ReDim Legend.GLab(Legend.NumGLab)
+            ReDim Legend.GroupLabels(Legend.NumGLab)
             For i = 0 To Legend.NumGLab
-                Call PlotRenderer3.ConfigureLegendGroup(1, i, Legend.GLab(i))
+                Call PlotRenderer3.ConfigureLegendGroup(1, i, Legend.GroupLabels(i))
             Next
             Legend.GLabUseActualSymSize = 1
             Legend.VertSpacingType = 1
@@ -467,9 +467,9 @@ Partial Module LegendDrawing
             ' to TLab(8) otherwise, so this bound must be at least 4 or 8 for those cases. Index 0
             ' is allocated but gets no text here.
             Legend.NumTLab = CellClassifier.ChooseByFlag(NumFactors, 4, 8)
-            ReDim Legend.TLab(Legend.NumTLab)
+            ReDim Legend.TextLabels(Legend.NumTLab)
             For i = 0 To Legend.NumTLab
-                Call PlotRenderer3.ConfigureLegendGroup(2, i, Legend.TLab(i))
+                Call PlotRenderer3.ConfigureLegendGroup(2, i, Legend.TextLabels(i))
             Next
 
             ' DiffsPlot and DiffsPlot1 share one value-axis title. The multi-factor branch repeats
@@ -490,35 +490,35 @@ Partial Module LegendDrawing
                     End Select
 
                     If NumFactors = 1 Then
-                        Legend.TLab(1).TxT.Text = StringTable.ReadString(120131)
-                        Legend.TLab(2).TxT.Text = strValueAxisTitle
-                        Legend.TLab(3).TxT.Text = StringTable.ReadString(120254)
-                        Legend.TLab(4).TxT.Text = StringTable.ReadString(108516)
+                        Legend.TextLabels(1).TxT.Text = StringTable.ReadString(120131)
+                        Legend.TextLabels(2).TxT.Text = strValueAxisTitle
+                        Legend.TextLabels(3).TxT.Text = StringTable.ReadString(120254)
+                        Legend.TextLabels(4).TxT.Text = StringTable.ReadString(108516)
                     Else
-                        Legend.TLab(1).TxT.Text = StringTable.ReadString(120131)
-                        Legend.TLab(2).TxT.Text = strValueAxisTitle
-                        Legend.TLab(3).TxT.Text = StringTable.ReadString(120254)
-                        Legend.TLab(4).TxT.Text = StringTable.ReadString(120131)
-                        Legend.TLab(5).TxT.Text = strValueAxisTitle
-                        Legend.TLab(6).TxT.Text = StringTable.ReadString(120254)
-                        Legend.TLab(7).TxT.Text = StringTable.ReadString(108516)
-                        Legend.TLab(8).TxT.Text = StringTable.ReadString(108516)
+                        Legend.TextLabels(1).TxT.Text = StringTable.ReadString(120131)
+                        Legend.TextLabels(2).TxT.Text = strValueAxisTitle
+                        Legend.TextLabels(3).TxT.Text = StringTable.ReadString(120254)
+                        Legend.TextLabels(4).TxT.Text = StringTable.ReadString(120131)
+                        Legend.TextLabels(5).TxT.Text = strValueAxisTitle
+                        Legend.TextLabels(6).TxT.Text = StringTable.ReadString(120254)
+                        Legend.TextLabels(7).TxT.Text = StringTable.ReadString(108516)
+                        Legend.TextLabels(8).TxT.Text = StringTable.ReadString(108516)
                     End If
                 Case Else
                     If NumFactors = 1 Then
-                        Legend.TLab(1).TxT.Text = StringTable.ReadString(565718)
-                        Legend.TLab(2).TxT.Text = StringTable.ReadString(108694)
-                        Legend.TLab(3).TxT.Text = StringTable.ReadString(565741)
-                        Legend.TLab(4).TxT.Text = StringTable.ReadString(108516)
+                        Legend.TextLabels(1).TxT.Text = StringTable.ReadString(565718)
+                        Legend.TextLabels(2).TxT.Text = StringTable.ReadString(108694)
+                        Legend.TextLabels(3).TxT.Text = StringTable.ReadString(565741)
+                        Legend.TextLabels(4).TxT.Text = StringTable.ReadString(108516)
                     Else
-                        Legend.TLab(1).TxT.Text = StringTable.ReadString(565718)
-                        Legend.TLab(2).TxT.Text = StringTable.ReadString(108694)
-                        Legend.TLab(3).TxT.Text = StringTable.ReadString(565741)
-                        Legend.TLab(4).TxT.Text = StringTable.ReadString(565718)
-                        Legend.TLab(5).TxT.Text = StringTable.ReadString(108694)
-                        Legend.TLab(6).TxT.Text = StringTable.ReadString(565741)
-                        Legend.TLab(7).TxT.Text = StringTable.ReadString(108516)
-                        Legend.TLab(8).TxT.Text = StringTable.ReadString(108516)
+                        Legend.TextLabels(1).TxT.Text = StringTable.ReadString(565718)
+                        Legend.TextLabels(2).TxT.Text = StringTable.ReadString(108694)
+                        Legend.TextLabels(3).TxT.Text = StringTable.ReadString(565741)
+                        Legend.TextLabels(4).TxT.Text = StringTable.ReadString(565718)
+                        Legend.TextLabels(5).TxT.Text = StringTable.ReadString(108694)
+                        Legend.TextLabels(6).TxT.Text = StringTable.ReadString(565741)
+                        Legend.TextLabels(7).TxT.Text = StringTable.ReadString(108516)
+                        Legend.TextLabels(8).TxT.Text = StringTable.ReadString(108516)
                     End If
             End Select
 
@@ -526,18 +526,18 @@ Partial Module LegendDrawing
             Legend.VLabColorSource = 0
             Legend.VLabWidthSource = 0
             Legend.NumVLab = 1
-            ReDim Legend.VLab(Legend.NumVLab)
+            ReDim Legend.ValueLabels2(Legend.NumVLab)
             For i = 0 To Legend.NumVLab
-                Call PlotRenderer3.ConfigureLegendGroup(3, i, Legend.VLab(i))
+                Call PlotRenderer3.ConfigureLegendGroup(3, i, Legend.ValueLabels2(i))
             Next
 
             Legend.SLabColorSource = 0
             Legend.SLabUseActualSymSize = 1
             Legend.SLabDisplayAsSquares = 0
             Legend.NumSLab = 1
-            ReDim Legend.SLab(Legend.NumSLab)
+            ReDim Legend.SymbolLabels(Legend.NumSLab)
             For i = 0 To Legend.NumSLab
-                Call PlotRenderer3.ConfigureLegendGroup(4, i, Legend.SLab(i))
+                Call PlotRenderer3.ConfigureLegendGroup(4, i, Legend.SymbolLabels(i))
             Next
 
             NumLines = 1

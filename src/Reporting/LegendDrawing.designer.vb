@@ -9,7 +9,7 @@ Partial Module LegendDrawing
 		n.AllocateArrays()
 		Dim i As Integer = 0
 		For y As Integer = 1 To e.Legend.NumSLab
-			With e.Legend.SLab(y)
+			With e.Legend.SymbolLabels(y)
 				i = 0
 				With e.ExtraSymbols.Ref(y)
 					.Valid = 0
@@ -21,17 +21,17 @@ Partial Module LegendDrawing
 				End With
 				If (.Show <> 0) And (e.ExtraSymbols.Ref(y).Active = 1) And (e.ExtraSymbols.Ref(y).Valid = 1) Then
 					If d = 1 Then
-						LegendLayout.AddLegendSection(i, e.Legend.SLab(y).NewColumn, e.Legend)
+						LegendLayout.AddLegendSection(i, e.Legend.SymbolLabels(y).NewColumn, e.Legend)
 					End If
 					If .CustomTitle = 1 Then
 						n = CType(.Title.Clone, LegendStructures.TextLineStructure)
 					End If
 					Dim ca As LegendStructures.SymbolStructure = CType(e.ExtraSymbols.Group(y).Clone, LegendStructures.SymbolStructure)
 					If .CustomFont = 0 Then
-						j = CType(e.Legend.SLab(0).TxT.Clone, LegendStructures.TextLineStructure)
+						j = CType(e.Legend.SymbolLabels(0).TxT.Clone, LegendStructures.TextLineStructure)
 						Select Case e.Legend.SLabColorSource
 							Case 0
-								j.Color = e.Legend.SLab(0).TxT.Color
+								j.Color = e.Legend.SymbolLabels(0).TxT.Color
 							Case 1
 								j.Color = AxisScaling.GetFillArgb(ca.Fill)
 								j.Transparency = ca.FillTransparency
@@ -43,14 +43,14 @@ Partial Module LegendDrawing
 						j = CType(.TxT.Clone, LegendStructures.TextLineStructure)
 					End If
 					If .CustomLayout = 0 Then
-						AxisScaling.CopyTextLineStyle(e.Legend.SLab(0).TxT, j)
+						AxisScaling.CopyTextLineStyle(e.Legend.SymbolLabels(0).TxT, j)
 					Else
 						AxisScaling.CopyTextLineStyle(.TxT, j)
 					End If
 					With j
 						Dim by As Integer = .LayType
 						.VertAlign(by) = 0
-						.Text = e.Legend.SLab(y).TxT.Text
+						.Text = e.Legend.SymbolLabels(y).TxT.Text
 					End With
 					e.Legend.EntryId += 1
 					Select Case d
@@ -69,11 +69,11 @@ Partial Module LegendDrawing
 							x = .TWidth
 							m = .THeight
 							Dim cf As Single
-							Dim ce As Single = e.Legend.SLab(0).SymbolSize * 0.01
-							If e.Legend.SLab(y).CustomSize = 0 Then
+							Dim ce As Single = e.Legend.SymbolLabels(0).SymbolSize * 0.01
+							If e.Legend.SymbolLabels(y).CustomSize = 0 Then
 								cf = 1
 							Else
-								cf = e.Legend.SLab(y).SymbolSize * 0.01
+								cf = e.Legend.SymbolLabels(y).SymbolSize * 0.01
 							End If
 							Select Case e.Legend.SLabDisplayAsSquares
 								Case 0
@@ -148,8 +148,8 @@ Partial Module LegendDrawing
 					End If
 					Select Case d
 						Case 1
-							If e.Legend.SLab(y).ShowVertSpace <> 0 Then
-								e.Legend.Entry(e.Legend.EntryId).VerticalSpace = e.Legend.SLab(y).VerticalSpace
+							If e.Legend.SymbolLabels(y).ShowVertSpace <> 0 Then
+								e.Legend.Entry(e.Legend.EntryId).VerticalSpace = e.Legend.SymbolLabels(y).VerticalSpace
 							End If
 						Case 2
 							With e.Legend.Entry(e.Legend.EntryId)
@@ -164,8 +164,8 @@ Partial Module LegendDrawing
 									Case Else
 										.WidthSymbol = CSng(ca.Radius * 2.8 + ca.BorderWidth)
 								End Select
-								If e.Legend.SLab(y).ShowVertSpace <> 0 Then
-									.VerticalSpace = e.Legend.SLab(y).VerticalSpace
+								If e.Legend.SymbolLabels(y).ShowVertSpace <> 0 Then
+									.VerticalSpace = e.Legend.SymbolLabels(y).VerticalSpace
 								End If
 							End With
 						Case 3
@@ -180,7 +180,7 @@ Partial Module LegendDrawing
 								cj = [as]
 							End If
 							cl = CInt(e.Legend.Top + e.Legend.MarginInside(2) + e.Legend.THeightTitle + e.Legend.SpacingBefore + e.Legend.Entry(e.Legend.EntryId).Vert)
-							If e.Legend.SLab(y).CustomTitle = 1 Then
+							If e.Legend.SymbolLabels(y).CustomTitle = 1 Then
 								cn = e.Legend.Entry(e.Legend.EntryId).WidthEntry
 								cm = CSng(e.Legend.Left + e.Legend.MarginInside(0) + e.Legend.Entry(e.Legend.EntryId).HortSymbol)
 								PlotFormFactory.DrawText(n, cn, o, CInt(cm), cl, 1, g)
@@ -219,8 +219,8 @@ Partial Module LegendDrawing
 					End Select
 					e.Legend.VertPosition += (e.Legend.SpacingBefore + e.Legend.SpacingAfter)
 					If e.Legend.Orientation = 0 Then
-						If e.Legend.SLab(y).ShowVertSpace <> 0 Then
-							e.Legend.VertPosition += e.Legend.SLab(y).VerticalSpace
+						If e.Legend.SymbolLabels(y).ShowVertSpace <> 0 Then
+							e.Legend.VertPosition += e.Legend.SymbolLabels(y).VerticalSpace
 						End If
 					End If
 					Select Case d

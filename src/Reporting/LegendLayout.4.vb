@@ -44,7 +44,7 @@ Partial Module LegendLayout
 			' the setup marks as shown are drawn; the rest are skipped.
 			If (Lo <= NumPerWrite) And (NGRP_GS.ShowItem(Lo) = 1) Then
 				Site = 0
-				With Legend.TLab(Lo)
+				With Legend.TextLabels(Lo)
 					TrueSiteNum = 0
 					' TrueSiteNum is 1 only when this label's line is active; AddEntry receives
 					' it.

@@ -92,7 +92,7 @@ Namespace Reporting
          ' The column index restarts for each label before any sections are added.
          For labelIndex = 1 To plot.Legend.NumTLab
             columnIndex = 0
-            With plot.Legend.TLab(labelIndex)
+            With plot.Legend.TextLabels(labelIndex)
                ' And is not short-circuiting, so lineTypes(labelIndex) is evaluated even for
                ' hidden labels. The index limit therefore applies to every label up to NumTLab.
                If (.Show <> 0) And (lineTypes(labelIndex).Active <> 0) Then

@@ -49,7 +49,7 @@ Partial Module LegendRenderer
             ReDim GridLine2(1)
             ReDim Box.Side(1)
 
-            Legend.Reset()
+            Legend.InitializeMargins()
             Labs.Reset()
             PD.Reset()
             Meta.Reset()
@@ -398,9 +398,9 @@ Partial Module LegendRenderer
             ' GLab
             Legend.NumGLab = NumSyms
             ' GLab has NumSyms + 1 entries, and all of them, including 0, are configured.
-            ReDim Legend.GLab(Legend.NumGLab)
+            ReDim Legend.GroupLabels(Legend.NumGLab)
             For GroupId = 0 To Legend.NumGLab
-                PlotRenderer3.ConfigureLegendGroup(1, GroupId, Legend.GLab(GroupId))
+                PlotRenderer3.ConfigureLegendGroup(1, GroupId, Legend.GroupLabels(GroupId))
             Next GroupId
             Legend.GLabUseActualSymSize = 1
             Legend.VertSpacingType = 1
@@ -413,9 +413,9 @@ Partial Module LegendRenderer
             ' branches below, because they write TLab(5) to TLab(8). If it gives 4 there, those
             ' writes go past the end of the array.
             Legend.NumTLab = CellClassifier.ChooseByFlag(NumFactors, 4, 8)
-            ReDim Legend.TLab(Legend.NumTLab)
+            ReDim Legend.TextLabels(Legend.NumTLab)
             For SubgroupId = 0 To Legend.NumTLab
-                PlotRenderer3.ConfigureLegendGroup(2, SubgroupId, Legend.TLab(SubgroupId))
+                PlotRenderer3.ConfigureLegendGroup(2, SubgroupId, Legend.TextLabels(SubgroupId))
             Next SubgroupId
 
             ' Summary, means and difference input use a second label that depends on the input
@@ -436,37 +436,37 @@ Partial Module LegendRenderer
                 ' the texts of 1 to 3, and 7 and 8 share one text. Entry 0 is configured but gets
                 ' no text.
                 If NumFactors = 1 Then
-                    Legend.TLab(1).TxT.Text = StringTable.ReadString(120131)
-                    Legend.TLab(2).TxT.Text = Sub2Name
-                    Legend.TLab(3).TxT.Text = StringTable.ReadString(120254)
-                    Legend.TLab(4).TxT.Text = StringTable.ReadString(108516)
+                    Legend.TextLabels(1).TxT.Text = StringTable.ReadString(120131)
+                    Legend.TextLabels(2).TxT.Text = Sub2Name
+                    Legend.TextLabels(3).TxT.Text = StringTable.ReadString(120254)
+                    Legend.TextLabels(4).TxT.Text = StringTable.ReadString(108516)
                 Else
-                    Legend.TLab(1).TxT.Text = StringTable.ReadString(120131)
-                    Legend.TLab(2).TxT.Text = Sub2Name
-                    Legend.TLab(3).TxT.Text = StringTable.ReadString(120254)
+                    Legend.TextLabels(1).TxT.Text = StringTable.ReadString(120131)
+                    Legend.TextLabels(2).TxT.Text = Sub2Name
+                    Legend.TextLabels(3).TxT.Text = StringTable.ReadString(120254)
 
-                    Legend.TLab(4).TxT.Text = StringTable.ReadString(120131)
-                    Legend.TLab(5).TxT.Text = Sub2Name
-                    Legend.TLab(6).TxT.Text = StringTable.ReadString(120254)
-                    Legend.TLab(7).TxT.Text = StringTable.ReadString(108516)
-                    Legend.TLab(8).TxT.Text = StringTable.ReadString(108516)
+                    Legend.TextLabels(4).TxT.Text = StringTable.ReadString(120131)
+                    Legend.TextLabels(5).TxT.Text = Sub2Name
+                    Legend.TextLabels(6).TxT.Text = StringTable.ReadString(120254)
+                    Legend.TextLabels(7).TxT.Text = StringTable.ReadString(108516)
+                    Legend.TextLabels(8).TxT.Text = StringTable.ReadString(108516)
                 End If
             Else
                 If NumFactors = 1 Then
-                    Legend.TLab(1).TxT.Text = StringTable.ReadString(565718)
-                    Legend.TLab(2).TxT.Text = StringTable.ReadString(108694)
-                    Legend.TLab(3).TxT.Text = StringTable.ReadString(565741)
-                    Legend.TLab(4).TxT.Text = StringTable.ReadString(108516)
+                    Legend.TextLabels(1).TxT.Text = StringTable.ReadString(565718)
+                    Legend.TextLabels(2).TxT.Text = StringTable.ReadString(108694)
+                    Legend.TextLabels(3).TxT.Text = StringTable.ReadString(565741)
+                    Legend.TextLabels(4).TxT.Text = StringTable.ReadString(108516)
                 Else
-                    Legend.TLab(1).TxT.Text = StringTable.ReadString(565718)
-                    Legend.TLab(2).TxT.Text = StringTable.ReadString(108694)
-                    Legend.TLab(3).TxT.Text = StringTable.ReadString(565741)
+                    Legend.TextLabels(1).TxT.Text = StringTable.ReadString(565718)
+                    Legend.TextLabels(2).TxT.Text = StringTable.ReadString(108694)
+                    Legend.TextLabels(3).TxT.Text = StringTable.ReadString(565741)
 
-                    Legend.TLab(4).TxT.Text = StringTable.ReadString(565718)
-                    Legend.TLab(5).TxT.Text = StringTable.ReadString(108694)
-                    Legend.TLab(6).TxT.Text = StringTable.ReadString(565741)
-                    Legend.TLab(7).TxT.Text = StringTable.ReadString(108516)
-                    Legend.TLab(8).TxT.Text = StringTable.ReadString(108516)
+                    Legend.TextLabels(4).TxT.Text = StringTable.ReadString(565718)
+                    Legend.TextLabels(5).TxT.Text = StringTable.ReadString(108694)
+                    Legend.TextLabels(6).TxT.Text = StringTable.ReadString(565741)
+                    Legend.TextLabels(7).TxT.Text = StringTable.ReadString(108516)
+                    Legend.TextLabels(8).TxT.Text = StringTable.ReadString(108516)
                 End If
             End If
 
@@ -475,9 +475,9 @@ Partial Module LegendRenderer
             Legend.VLabWidthSource = 0
             ' Bound 1 gives two entries, 0 and 1. The same holds for SLab below.
             Legend.NumVLab = 1
-            ReDim Legend.VLab(Legend.NumVLab)
+            ReDim Legend.ValueLabels2(Legend.NumVLab)
             For SubgroupId = 0 To Legend.NumVLab
-                PlotRenderer3.ConfigureLegendGroup(3, SubgroupId, Legend.VLab(SubgroupId))
+                PlotRenderer3.ConfigureLegendGroup(3, SubgroupId, Legend.ValueLabels2(SubgroupId))
             Next SubgroupId
 
             ' SLab
@@ -485,9 +485,9 @@ Partial Module LegendRenderer
             Legend.SLabUseActualSymSize = 1
             Legend.SLabDisplayAsSquares = 0
             Legend.NumSLab = 1
-            ReDim Legend.SLab(Legend.NumSLab)
+            ReDim Legend.SymbolLabels(Legend.NumSLab)
             For j = 0 To Legend.NumSLab
-                PlotRenderer3.ConfigureLegendGroup(4, j, Legend.SLab(j))
+                PlotRenderer3.ConfigureLegendGroup(4, j, Legend.SymbolLabels(j))
             Next j
 
             ' Line

@@ -162,7 +162,7 @@ Partial Module LegendRenderer
 		Dim column As Integer = 0
 		Dim k As Integer
 		For k = 1 To plot.Legend.NumSLab
-			With plot.Legend.SLab(k)
+			With plot.Legend.SymbolLabels(k)
 				column = 0
 				With plot.ExtraSymbols.Ref(k)
 					.Valid = 0
@@ -174,17 +174,17 @@ Partial Module LegendRenderer
 				End With
 				If .Show <> 0 And (plot.ExtraSymbols.Ref(k).Active = 1) And (plot.ExtraSymbols.Ref(k).Valid = 1) Then
 					If (phase = 1) Then
-						LegendLayout.AddLegendSection(column, plot.Legend.SLab(k).NewColumn, plot.Legend)
+						LegendLayout.AddLegendSection(column, plot.Legend.SymbolLabels(k).NewColumn, plot.Legend)
 					End If
 					If (.CustomTitle = 1) Then titleLine = .Title.Clone()
 					Dim symbol As LegendStructures.SymbolStructure = plot.ExtraSymbols.Group(k).Clone()
 					If (.CustomFont = 0) Then
-						textLine = plot.Legend.SLab(0).TxT.Clone()
+						textLine = plot.Legend.SymbolLabels(0).TxT.Clone()
 						' 0 keeps the default text color, 1 takes the symbol fill and 2 takes the
 						' symbol border.
 						Select Case (plot.Legend.SLabColorSource)
 							Case 0
-								textLine.Color = plot.Legend.SLab(0).TxT.Color
+								textLine.Color = plot.Legend.SymbolLabels(0).TxT.Color
 							Case 1
 								textLine.Color = AxisScaling.GetFillArgb(symbol.Fill)
 								textLine.Transparency = symbol.FillTransparency
@@ -196,14 +196,14 @@ Partial Module LegendRenderer
 						textLine = .TxT.Clone()
 					End If
 					If (.CustomLayout = 0) Then
-						AxisScaling.CopyTextLineStyle(plot.Legend.SLab(0).TxT, textLine)
+						AxisScaling.CopyTextLineStyle(plot.Legend.SymbolLabels(0).TxT, textLine)
 					Else
 						AxisScaling.CopyTextLineStyle(.TxT, textLine)
 					End If
 					textLine.VertAlign(textLine.LayType) = 0
 					' The label text always comes from the entry itself, even when the default
 					' font is used.
-					textLine.Text = plot.Legend.SLab(k).TxT.Text
+					textLine.Text = plot.Legend.SymbolLabels(k).TxT.Text
 					plot.Legend.EntryId = plot.Legend.EntryId + 1
 					Select Case phase
 						Case 1
@@ -222,12 +222,12 @@ Partial Module LegendRenderer
 							End If
 							textWidth = .TWidth
 							textHeight = .THeight
-							Dim baseScale As Single = CSng(plot.Legend.SLab(0).SymbolSize * 0.01)
+							Dim baseScale As Single = CSng(plot.Legend.SymbolLabels(0).SymbolSize * 0.01)
 							Dim entryScale As Single
-							If (plot.Legend.SLab(k).CustomSize = 0) Then
+							If (plot.Legend.SymbolLabels(k).CustomSize = 0) Then
 								entryScale = 1
 							Else
-								entryScale = CSng(plot.Legend.SLab(k).SymbolSize * 0.01)
+								entryScale = CSng(plot.Legend.SymbolLabels(k).SymbolSize * 0.01)
 							End If
 							Dim scaledRadius, squareRadius As Single
 							Select Case plot.Legend.SLabDisplayAsSquares
@@ -322,8 +322,8 @@ Partial Module LegendRenderer
 					End If
 					Select Case phase
 						Case 1
-							If plot.Legend.SLab(k).ShowVertSpace Then
-								plot.Legend.Entry(plot.Legend.EntryId).VerticalSpace = plot.Legend.SLab(k).VerticalSpace
+							If plot.Legend.SymbolLabels(k).ShowVertSpace Then
+								plot.Legend.Entry(plot.Legend.EntryId).VerticalSpace = plot.Legend.SymbolLabels(k).VerticalSpace
 							End If
 						Case 2
 							With plot.Legend.Entry(plot.Legend.EntryId)
@@ -341,8 +341,8 @@ Partial Module LegendRenderer
 									Case Else
 										.WidthSymbol = CSng(symbol.Radius * 2.8 + symbol.BorderWidth)
 								End Select
-								If plot.Legend.SLab(k).ShowVertSpace Then
-									.VerticalSpace = plot.Legend.SLab(k).VerticalSpace
+								If plot.Legend.SymbolLabels(k).ShowVertSpace Then
+									.VerticalSpace = plot.Legend.SymbolLabels(k).VerticalSpace
 								End If
 							End With
 						Case 3
@@ -356,7 +356,7 @@ Partial Module LegendRenderer
 								boxHeight = rowHeight
 							End If
 							entryTop = plot.Legend.Top + plot.Legend.MarginInside(2) + plot.Legend.THeightTitle + plot.Legend.SpacingBefore + plot.Legend.Entry(plot.Legend.EntryId).Vert
-							If plot.Legend.SLab(k).CustomTitle = 1 Then
+							If plot.Legend.SymbolLabels(k).CustomTitle = 1 Then
 								Dim entryWidth As Single = plot.Legend.Entry(plot.Legend.EntryId).WidthEntry
 								Dim titleLeft As Single = plot.Legend.Left + plot.Legend.MarginInside(0) + plot.Legend.Entry(plot.Legend.EntryId).HortSymbol
 								PlotFormFactory.DrawText(titleLine, entryWidth, titleHeight, CInt(titleLeft), entryTop, 1, gfx)
@@ -401,8 +401,8 @@ Partial Module LegendRenderer
 							plot.Legend.VertPosition = plot.Legend.VertPosition + rowHeight
 					End Select
 					plot.Legend.VertPosition = plot.Legend.VertPosition + (plot.Legend.SpacingBefore + plot.Legend.SpacingAfter)
-					If plot.Legend.Orientation = 0 AndAlso plot.Legend.SLab(k).ShowVertSpace <> 0 Then
-						plot.Legend.VertPosition = plot.Legend.VertPosition + plot.Legend.SLab(k).VerticalSpace
+					If plot.Legend.Orientation = 0 AndAlso plot.Legend.SymbolLabels(k).ShowVertSpace <> 0 Then
+						plot.Legend.VertPosition = plot.Legend.VertPosition + plot.Legend.SymbolLabels(k).VerticalSpace
 					End If
 					Select Case phase
 						Case 1

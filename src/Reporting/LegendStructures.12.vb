@@ -503,7 +503,7 @@ Public Structure KMAtRiskTableType : Implements ICloneable
 
         S = GlobalSettings.LocalizedTextEighty
         Serialize = Version.ToString
-        Serialize = Serialize & S & Table.Serialize
+        Serialize = Serialize & S & Table.ToFingerprint
         Serialize = Serialize & S & NumGroups.ToString
         ' Writes NumGroups + 1 pairs of values, so GValues must reach index NumGroups.
         For jj = 0 To NumGroups

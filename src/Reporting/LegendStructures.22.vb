@@ -201,7 +201,7 @@ Partial Friend Module LegendStructures
               & Delimiter & GridLine2(0).Serialize _
               & Delimiter & GridLine2(1).Serialize _
               & Delimiter & Labs.SerializeFourTitles _
-              & Delimiter & Legend.Serialize _
+              & Delimiter & Legend.ToFingerprint _
               & Delimiter & Meta.Serialize
             ' Writes NumOrder + 1 values, so Order must hold at least indices 0 To NumOrder.
             For n = 0 To NumOrder

@@ -242,7 +242,7 @@ Partial Module LegendStructures
             e = e & d & GridLine2(0).Serialize
             e = e & d & GridLine2(1).Serialize
             e = e & d & Labs.SerializeFourTitles
-            e = e & d & Legend.Serialize
+            e = e & d & Legend.ToFingerprint
             e = e & d & Meta.Serialize
             ' Writes NumPaintListBoxOrder + 1 values, from index 0 through the count.
             For f = 0 To NumPaintListBoxOrder

@@ -91,7 +91,7 @@ Partial Module LegendStructures
 			OutString = OutString & FF & GridLine2(1).Serialize
 			
 			OutString = OutString & FF & Labs.SerializeFourTitles
-			OutString = OutString & FF & Legend.Serialize
+			OutString = OutString & FF & Legend.ToFingerprint
 			OutString = OutString & FF & Meta.Serialize
 			
 			
@@ -228,7 +228,7 @@ Partial Module LegendStructures
 			OutString = OutString & FF & GridLine2(1).Serialize
 			
 			OutString = OutString & FF & Labs.SerializeFourTitles
-			OutString = OutString & FF & Legend.Serialize
+			OutString = OutString & FF & Legend.ToFingerprint
 			OutString = OutString & FF & Meta.Serialize
 			
 			

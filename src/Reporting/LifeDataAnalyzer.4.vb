@@ -74,14 +74,14 @@ Namespace Reporting
             ' Index 1 holds the response, and predictor k is at k+1.
             co.Labels.XVar = _variableNames(_predictorIndex + 1)
             co.Labels.YVar = _variableNames(1)
-            co.Labels.X = co.Labels.XVar
-            co.Labels.Y = co.Labels.YVar
-            co.Labels.T = co.Labels.Y & StringTable.ReadString(566694) & co.Labels.X 'Title
-            co.Labels.T1 = ""           'Subtitle
-            co.Labels.T2 = ""           'Title 2 frame title
-            co.Labels.G = StringTable.ReadString(374982)
+            co.Labels.LabelX = co.Labels.XVar
+            co.Labels.LabelY = co.Labels.YVar
+            co.Labels.LabelT = co.Labels.LabelY & StringTable.ReadString(566694) & co.Labels.LabelX 'Title
+            co.Labels.TextLabel1 = ""           'Subtitle
+            co.Labels.TextLabel2 = ""           'Title 2 frame title
+            co.Labels.GroupLabel = StringTable.ReadString(374982)
             co.OutMsg = StringTable.ReadString(1271941) & _varIndex.ToString
-            co.Labels.SetValues(_variableSpecs(_predictorIndex + 1).VarNo, _variableSpecs(1).VarNo, 0) 'x and y
+            co.Labels.LoadVariableInfo(_variableSpecs(_predictorIndex + 1).VarNo, _variableSpecs(1).VarNo, 0) 'x and y
             Dim plotArray() As LegendStructures.PlotArrayType
             co.PlotSubType = _panelObjects(_panelIndexA).PlotSubType
             co.ShowRadiusPct = _panelObjects(_panelIndexA).ShowRadiusPct

@@ -209,14 +209,14 @@ Partial Friend NotInheritable Class ModelFitter2
 			Fit.FPT.EditInteractive = CInt(PanelObjects(125).V(0))
 			Fit.FPT.PlotSubType = PanelObjects(scatterIdx).PlotSubType
 			Fit.FPT.NumRows = Fit.FPT.NumObs
-			Fit.FPT.Labels.X = Fit.FPT.LabX
-			Fit.FPT.Labels.Y = Fit.FPT.LabY
-			Fit.FPT.Labels.XVar = Fit.FPT.Labels.X
-			Fit.FPT.Labels.YVar = Fit.FPT.Labels.Y
-			Fit.FPT.Labels.T = Fit.FPT.Labels.Y & StringTable.ReadString(536181) & Fit.FPT.Labels.X
-			Fit.FPT.Labels.G = StringTable.ReadString(26756)
-			Fit.FPT.Labels.M = StringTable.ReadString(566639) & Fit.FPT.Model
-			Fit.FPT.Labels.SetLabelSources(GroupCount, ReportRow, 0)
+			Fit.FPT.Labels.LabelX = Fit.FPT.LabX
+			Fit.FPT.Labels.LabelY = Fit.FPT.LabY
+			Fit.FPT.Labels.XVar = Fit.FPT.Labels.LabelX
+			Fit.FPT.Labels.YVar = Fit.FPT.Labels.LabelY
+			Fit.FPT.Labels.LabelT = Fit.FPT.Labels.LabelY & StringTable.ReadString(536181) & Fit.FPT.Labels.LabelX
+			Fit.FPT.Labels.GroupLabel = StringTable.ReadString(26756)
+			Fit.FPT.Labels.LabelM = StringTable.ReadString(566639) & Fit.FPT.Model
+			Fit.FPT.Labels.LoadVariableInfo(GroupCount, ReportRow, 0)
 			Fit.IdWmf = 1
 			CurveModels.ShowScatterPlotAgain(Fit, StdErrors, ResultBuffer, PanelObjects(scatterIdx).V(0), Panel)
 		End If
@@ -229,18 +229,18 @@ Partial Friend NotInheritable Class ModelFitter2
 			Fit.FPT.EditInteractive = CInt(PanelObjects(69).V(0))
 			Fit.FPT.PlotSubType = PanelObjects(transIdx).PlotSubType
 			Fit.FPT.NumRows = Fit.FPT.NumObs
-			Fit.FPT.Labels.X = Fit.FPT.LabX
-			Fit.FPT.Labels.Y = Fit.FPT.LabTranY
-			Fit.FPT.Labels.XVar = Fit.FPT.Labels.X
-			Fit.FPT.Labels.YVar = Fit.FPT.Labels.Y
-			Fit.FPT.Labels.T = Fit.FPT.Labels.Y & StringTable.ReadString(536181) & Fit.FPT.Labels.X
-			Fit.FPT.Labels.G = StringTable.ReadString(26756)
-			Fit.FPT.Labels.M = StringTable.ReadString(566639) & Fit.FPT.Model
+			Fit.FPT.Labels.LabelX = Fit.FPT.LabX
+			Fit.FPT.Labels.LabelY = Fit.FPT.LabTranY
+			Fit.FPT.Labels.XVar = Fit.FPT.Labels.LabelX
+			Fit.FPT.Labels.YVar = Fit.FPT.Labels.LabelY
+			Fit.FPT.Labels.LabelT = Fit.FPT.Labels.LabelY & StringTable.ReadString(536181) & Fit.FPT.Labels.LabelX
+			Fit.FPT.Labels.GroupLabel = StringTable.ReadString(26756)
+			Fit.FPT.Labels.LabelM = StringTable.ReadString(566639) & Fit.FPT.Model
 			' An axis links back to its data column only when its transform number is 6. Otherwise
 			' the source passed is 0.
 			xVarLabel = If(Fit.FPT.XTransNo = 6, GroupCount, 0)
 			yVarLabel = If(Fit.FPT.YTransNo = 6, ReportRow, 0)
-			Fit.FPT.Labels.SetLabelSources(xVarLabel, yVarLabel, 0)
+			Fit.FPT.Labels.LoadVariableInfo(xVarLabel, yVarLabel, 0)
 			Fit.IdWmf = 1
 			CurveModels.ShowScatterPlotAgain(Fit, StdErrors, ObsXs, PanelObjects(transIdx).V(0), Panel)
 		End If
@@ -258,18 +258,18 @@ Partial Friend NotInheritable Class ModelFitter2
 			SpInParms.NumGroups = 1
 			ReDim SpInParms.GroupName(SpInParms.NumGroups)
 			SpInParms.NumRows = Fit.FPT.NumObs
-			SpInParms.Labels.X = Fit.FPT.LabX
-			SpInParms.Labels.Y = StringTable.ReadString(566612) & Fit.FPT.LabY
-			SpInParms.Labels.XVar = SpInParms.Labels.X
-			SpInParms.Labels.YVar = SpInParms.Labels.Y
-			SpInParms.Labels.M = StringTable.ReadString(566639) & Fit.FPT.Model
-			SpInParms.Labels.T1 = ""
-			SpInParms.Labels.T2 = ""
-			SpInParms.Labels.G = ""
-			SpInParms.Labels.GV = ""
+			SpInParms.Labels.LabelX = Fit.FPT.LabX
+			SpInParms.Labels.LabelY = StringTable.ReadString(566612) & Fit.FPT.LabY
+			SpInParms.Labels.XVar = SpInParms.Labels.LabelX
+			SpInParms.Labels.YVar = SpInParms.Labels.LabelY
+			SpInParms.Labels.LabelM = StringTable.ReadString(566639) & Fit.FPT.Model
+			SpInParms.Labels.TextLabel1 = ""
+			SpInParms.Labels.TextLabel2 = ""
+			SpInParms.Labels.GroupLabel = ""
+			SpInParms.Labels.GroupValue = ""
 			SpInParms.GroupName(1) = ""
-			SpInParms.Labels.T = SpInParms.Labels.Y & StringTable.ReadString(536181) & SpInParms.Labels.X
-			SpInParms.Labels.SetLabelSources(GroupCount, 0, 0)
+			SpInParms.Labels.LabelT = SpInParms.Labels.LabelY & StringTable.ReadString(536181) & SpInParms.Labels.LabelX
+			SpInParms.Labels.LoadVariableInfo(GroupCount, 0, 0)
 			ReDim residPoints(SpInParms.NumRows)
 			residCount = 0
 			For residRow = 1 To Fit.FPT.NumObs
@@ -310,19 +310,19 @@ Partial Friend NotInheritable Class ModelFitter2
 			SpOutParms.NumGroups = 1
 			ReDim SpOutParms.GroupName(SpOutParms.NumGroups)
 			SpOutParms.NumRows = Fit.FPT.NumObs
-			SpOutParms.Labels.X = Fit.FPT.LabTranX
-			SpOutParms.Labels.Y = StringTable.ReadString(566612) & Fit.FPT.LabTranY
-			SpOutParms.Labels.XVar = SpOutParms.Labels.X
-			SpOutParms.Labels.YVar = SpOutParms.Labels.Y
-			SpOutParms.Labels.M = StringTable.ReadString(566639) & Fit.FPT.Model
-			SpOutParms.Labels.T1 = ""
-			SpOutParms.Labels.T2 = ""
-			SpOutParms.Labels.G = ""
-			SpOutParms.Labels.GV = ""
+			SpOutParms.Labels.LabelX = Fit.FPT.LabTranX
+			SpOutParms.Labels.LabelY = StringTable.ReadString(566612) & Fit.FPT.LabTranY
+			SpOutParms.Labels.XVar = SpOutParms.Labels.LabelX
+			SpOutParms.Labels.YVar = SpOutParms.Labels.LabelY
+			SpOutParms.Labels.LabelM = StringTable.ReadString(566639) & Fit.FPT.Model
+			SpOutParms.Labels.TextLabel1 = ""
+			SpOutParms.Labels.TextLabel2 = ""
+			SpOutParms.Labels.GroupLabel = ""
+			SpOutParms.Labels.GroupValue = ""
 			SpOutParms.GroupName(1) = ""
-			SpOutParms.Labels.T = SpOutParms.Labels.Y & StringTable.ReadString(536181) & SpOutParms.Labels.X
+			SpOutParms.Labels.LabelT = SpOutParms.Labels.LabelY & StringTable.ReadString(536181) & SpOutParms.Labels.LabelX
 			predXVarLabel = If(Fit.FPT.XTransNo = 6, GroupCount, 0)
-			SpOutParms.Labels.SetLabelSources(predXVarLabel, 0, 0)
+			SpOutParms.Labels.LoadVariableInfo(predXVarLabel, 0, 0)
 			ReDim predPoints(SpOutParms.NumRows)
 			predCount = 0
 			For predRow = 1 To Fit.FPT.NumObs

@@ -257,7 +257,7 @@ Partial Structure MosaicPlotStructure
 		FileBuffer = FileBuffer + Wy + GridLine2(0).Serialize
 		FileBuffer = FileBuffer + Wy + GridLine2(1).Serialize
 		FileBuffer = FileBuffer + Wy + Labs.SerializeFourTitles
-		FileBuffer = FileBuffer + Wy + Legend.Serialize
+		FileBuffer = FileBuffer + Wy + Legend.ToFingerprint
 		FileBuffer = FileBuffer + Wy + Meta.Serialize
 		' This writes NumOrder + 1 values. NumOrder itself is written earlier, so the reader knows
 		' how many to take.

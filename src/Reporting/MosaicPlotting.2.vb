@@ -302,14 +302,14 @@ Partial Module MosaicPlotting
 
                 'Set axis labels
                 If MP.Meta.Rotated Then
-                    tTitle1 = MosaicIn.SPL.Labels.T1
-                    tTitle2 = MosaicIn.SPL.Labels.T2
-                    tTitle3 = MosaicIn.SPL.Labels.T3
-                    tTitle4 = MosaicIn.SPL.Labels.T4
-                    MosaicIn.SPL.Labels.T1 = tTitle2
-                    MosaicIn.SPL.Labels.T2 = tTitle1
-                    MosaicIn.SPL.Labels.T3 = tTitle4
-                    MosaicIn.SPL.Labels.T4 = tTitle3
+                    tTitle1 = MosaicIn.SPL.Labels.TextLabel1
+                    tTitle2 = MosaicIn.SPL.Labels.TextLabel2
+                    tTitle3 = MosaicIn.SPL.Labels.TextLabel3
+                    tTitle4 = MosaicIn.SPL.Labels.TextLabel4
+                    MosaicIn.SPL.Labels.TextLabel1 = tTitle2
+                    MosaicIn.SPL.Labels.TextLabel2 = tTitle1
+                    MosaicIn.SPL.Labels.TextLabel3 = tTitle4
+                    MosaicIn.SPL.Labels.TextLabel4 = tTitle3
                 End If
 
                 PlotRenderer3.FillTemplateText(MP.Axis(MP.Meta.HighGroup).Label, MosaicIn.SPL)

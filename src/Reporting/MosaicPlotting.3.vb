@@ -290,14 +290,14 @@ Partial Module MosaicPlotting
 				' The swap writes into Inp.SPL, so it persists after return and a second call
 				' swaps back. It must come before FillTemplateText, which reads these labels.
 				If Mos.Meta.Rotated Then
-					Dim T1 As String = Inp.SPL.Labels.T1
-					Dim T2 As String = Inp.SPL.Labels.T2
-					Dim T3 As String = Inp.SPL.Labels.T3
-					Dim T4 As String = Inp.SPL.Labels.T4
-					Inp.SPL.Labels.T1 = T2
-					Inp.SPL.Labels.T2 = T1
-					Inp.SPL.Labels.T3 = T4
-					Inp.SPL.Labels.T4 = T3
+					Dim T1 As String = Inp.SPL.Labels.TextLabel1
+					Dim T2 As String = Inp.SPL.Labels.TextLabel2
+					Dim T3 As String = Inp.SPL.Labels.TextLabel3
+					Dim T4 As String = Inp.SPL.Labels.TextLabel4
+					Inp.SPL.Labels.TextLabel1 = T2
+					Inp.SPL.Labels.TextLabel2 = T1
+					Inp.SPL.Labels.TextLabel3 = T4
+					Inp.SPL.Labels.TextLabel4 = T3
 				End If
 
 				'Make sure the base labels get put in

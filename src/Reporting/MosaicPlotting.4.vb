@@ -350,14 +350,14 @@ Partial Module MosaicPlotting
 
                 'The label group order corrects the formatting of the labels when they are rotated
                 If e.Meta.Rotated Then
-                    XgrpName = d.SPL.Labels.T1
-                    ygrpname = d.SPL.Labels.T2
-                    TitleGrp3 = d.SPL.Labels.T3
-                    TitleGrp4 = d.SPL.Labels.T4
-                    d.SPL.Labels.T1 = ygrpname
-                    d.SPL.Labels.T2 = XgrpName
-                    d.SPL.Labels.T3 = TitleGrp4
-                    d.SPL.Labels.T4 = TitleGrp3
+                    XgrpName = d.SPL.Labels.TextLabel1
+                    ygrpname = d.SPL.Labels.TextLabel2
+                    TitleGrp3 = d.SPL.Labels.TextLabel3
+                    TitleGrp4 = d.SPL.Labels.TextLabel4
+                    d.SPL.Labels.TextLabel1 = ygrpname
+                    d.SPL.Labels.TextLabel2 = XgrpName
+                    d.SPL.Labels.TextLabel3 = TitleGrp4
+                    d.SPL.Labels.TextLabel4 = TitleGrp3
                 End If
 
 

@@ -385,14 +385,14 @@ Partial Module MosaicPlotting
                     Next
                 Next
                 With Mosaic.SPL
-                    .Labels.X = .Grp1Name(0)
-                    .Labels.Y = .Grp2Name(0)
-                    .Labels.T = StringTable.ReadString(569569)
-                    .Labels.G = .Grp2Name(0)
-                    .Labels.T1 = JoinLevelLabels(.NumLevels(1), .Grp1Name)
-                    .Labels.T2 = JoinLevelLabels(.NumLevels(2), .Grp2Name)
-                    .Labels.T3 = ""
-                    .Labels.T4 = ""
+                    .Labels.LabelX = .Grp1Name(0)
+                    .Labels.LabelY = .Grp2Name(0)
+                    .Labels.LabelT = StringTable.ReadString(569569)
+                    .Labels.GroupLabel = .Grp2Name(0)
+                    .Labels.TextLabel1 = JoinLevelLabels(.NumLevels(1), .Grp1Name)
+                    .Labels.TextLabel2 = JoinLevelLabels(.NumLevels(2), .Grp2Name)
+                    .Labels.TextLabel3 = ""
+                    .Labels.TextLabel4 = ""
                 End With
             Case 3
                 For First = 1 To Mosaic.SPL.NumLevels(1)
@@ -415,15 +415,15 @@ Partial Module MosaicPlotting
                     Next
                 Next
                 With Mosaic.SPL
-                    .Labels.X = .Grp1Name(0)
-                    .Labels.Y = .Grp2Name(0)
-                    .Labels.Z = .Grp3Name(0)
-                    .Labels.T = StringTable.ReadString(569636)
-                    .Labels.G = .Grp3Name(0)
-                    .Labels.T1 = JoinLevelLabels(.NumLevels(1), .Grp1Name)
-                    .Labels.T2 = JoinLevelLabels(.NumLevels(2), .Grp2Name)
-                    .Labels.T3 = JoinLevelLabels(.NumLevels(3), .Grp3Name)
-                    .Labels.T4 = ""
+                    .Labels.LabelX = .Grp1Name(0)
+                    .Labels.LabelY = .Grp2Name(0)
+                    .Labels.LabelZ = .Grp3Name(0)
+                    .Labels.LabelT = StringTable.ReadString(569636)
+                    .Labels.GroupLabel = .Grp3Name(0)
+                    .Labels.TextLabel1 = JoinLevelLabels(.NumLevels(1), .Grp1Name)
+                    .Labels.TextLabel2 = JoinLevelLabels(.NumLevels(2), .Grp2Name)
+                    .Labels.TextLabel3 = JoinLevelLabels(.NumLevels(3), .Grp3Name)
+                    .Labels.TextLabel4 = ""
                 End With
 
             Case 4
@@ -451,16 +451,16 @@ Partial Module MosaicPlotting
                     Next
                 Next
                 With Mosaic.SPL
-                    .Labels.X = .Grp1Name(0)
-                    .Labels.Y = .Grp2Name(0)
-                    .Labels.Z = .Grp3Name(0)
-                    .Labels.Z = .Grp4Name(0)
-                    .Labels.T = StringTable.ReadString(569723)
-                    .Labels.G = .Grp4Name(0)
-                    .Labels.T1 = JoinLevelLabels(.NumLevels(1), .Grp1Name)
-                    .Labels.T2 = JoinLevelLabels(.NumLevels(2), .Grp2Name)
-                    .Labels.T3 = JoinLevelLabels(.NumLevels(3), .Grp3Name)
-                    .Labels.T4 = JoinLevelLabels(.NumLevels(4), .Grp4Name)
+                    .Labels.LabelX = .Grp1Name(0)
+                    .Labels.LabelY = .Grp2Name(0)
+                    .Labels.LabelZ = .Grp3Name(0)
+                    .Labels.LabelZ = .Grp4Name(0)
+                    .Labels.LabelT = StringTable.ReadString(569723)
+                    .Labels.GroupLabel = .Grp4Name(0)
+                    .Labels.TextLabel1 = JoinLevelLabels(.NumLevels(1), .Grp1Name)
+                    .Labels.TextLabel2 = JoinLevelLabels(.NumLevels(2), .Grp2Name)
+                    .Labels.TextLabel3 = JoinLevelLabels(.NumLevels(3), .Grp3Name)
+                    .Labels.TextLabel4 = JoinLevelLabels(.NumLevels(4), .Grp4Name)
                 End With
         End Select
 

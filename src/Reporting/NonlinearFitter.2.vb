@@ -172,14 +172,14 @@ Namespace Reporting
                 _fitState.FPT.EditInteractive = _panelObjects(35).V(0)
                 _fitState.FPT.PlotSubType = _panelObjects(i).PlotSubType
                 _fitState.FPT.NumRows = _fitState.FPT.NumObs
-                _fitState.FPT.Labels.X = _fitState.FPT.LabX
-                _fitState.FPT.Labels.Y = _fitState.FPT.LabY
-                _fitState.FPT.Labels.XVar = _fitState.FPT.Labels.X
-                _fitState.FPT.Labels.YVar = _fitState.FPT.Labels.Y
-                _fitState.FPT.Labels.T = _fitState.FPT.Labels.Y & StringTable.ReadString(536181) & _fitState.FPT.Labels.X
-                _fitState.FPT.Labels.G = StringTable.ReadString(26756)
-                _fitState.FPT.Labels.M = StringTable.ReadString(566639) & _fitState.FPT.Model
-                _fitState.FPT.Labels.SetTransforms(_dfNumerator, _selectedIndex, 0)
+                _fitState.FPT.Labels.LabelX = _fitState.FPT.LabX
+                _fitState.FPT.Labels.LabelY = _fitState.FPT.LabY
+                _fitState.FPT.Labels.XVar = _fitState.FPT.Labels.LabelX
+                _fitState.FPT.Labels.YVar = _fitState.FPT.Labels.LabelY
+                _fitState.FPT.Labels.LabelT = _fitState.FPT.Labels.LabelY & StringTable.ReadString(536181) & _fitState.FPT.Labels.LabelX
+                _fitState.FPT.Labels.GroupLabel = StringTable.ReadString(26756)
+                _fitState.FPT.Labels.LabelM = StringTable.ReadString(566639) & _fitState.FPT.Model
+                _fitState.FPT.Labels.LoadVariableInfo(_dfNumerator, _selectedIndex, 0)
                 ' Both fit scatter plots, original and transformed scale, are written into group
                 ' 1.
                 _fitState.IdWmf = 1
@@ -194,18 +194,18 @@ Namespace Reporting
                 _fitState.FPT.EditInteractive = _panelObjects(69).V(0)
                 _fitState.FPT.PlotSubType = _panelObjects(j).PlotSubType
                 _fitState.FPT.NumRows = _fitState.FPT.NumObs
-                _fitState.FPT.Labels.X = _fitState.FPT.LabTranX
-                _fitState.FPT.Labels.Y = _fitState.FPT.LabTranY
-                _fitState.FPT.Labels.XVar = _fitState.FPT.Labels.X
-                _fitState.FPT.Labels.YVar = _fitState.FPT.Labels.Y
-                _fitState.FPT.Labels.T = _fitState.FPT.Labels.Y & StringTable.ReadString(536181) & _fitState.FPT.Labels.X
-                _fitState.FPT.Labels.G = StringTable.ReadString(26756)
-                _fitState.FPT.Labels.M = StringTable.ReadString(566639) & _fitState.FPT.Model
+                _fitState.FPT.Labels.LabelX = _fitState.FPT.LabTranX
+                _fitState.FPT.Labels.LabelY = _fitState.FPT.LabTranY
+                _fitState.FPT.Labels.XVar = _fitState.FPT.Labels.LabelX
+                _fitState.FPT.Labels.YVar = _fitState.FPT.Labels.LabelY
+                _fitState.FPT.Labels.LabelT = _fitState.FPT.Labels.LabelY & StringTable.ReadString(536181) & _fitState.FPT.Labels.LabelX
+                _fitState.FPT.Labels.GroupLabel = StringTable.ReadString(26756)
+                _fitState.FPT.Labels.LabelM = StringTable.ReadString(566639) & _fitState.FPT.Model
                 ' Transform indices are passed to the labels only when transform 6 is chosen. For
                 ' any other transform, 0 is passed.
                 If _fitState.FPT.XTransNo = 6 Then xTran = _dfNumerator Else xTran = 0
                 If _fitState.FPT.YTransNo = 6 Then yTran = _selectedIndex Else yTran = 0
-                _fitState.FPT.Labels.SetTransforms(xTran, yTran, 0)
+                _fitState.FPT.Labels.LoadVariableInfo(xTran, yTran, 0)
                 _fitState.IdWmf = 1
                 CurveModels.ShowScatterPlotAgain(_fitState, _targetVector, _xVector, _panelObjects(j).V(0), _panelForm)
             End If
@@ -223,18 +223,18 @@ Namespace Reporting
                 x.NumGroups = 1
                 ReDim x.GroupName(0 To x.NumGroups)
                 x.NumRows = _fitState.FPT.NumObs
-                x.Labels.X = _fitState.FPT.LabX
-                x.Labels.Y = StringTable.ReadString(566612) & _fitState.FPT.LabY
-                x.Labels.XVar = x.Labels.X
-                x.Labels.YVar = x.Labels.Y
-                x.Labels.M = StringTable.ReadString(566639) & _fitState.FPT.Model
-                x.Labels.T1 = ""
-                x.Labels.T2 = ""
-                x.Labels.G = ""
-                x.Labels.GV = ""
+                x.Labels.LabelX = _fitState.FPT.LabX
+                x.Labels.LabelY = StringTable.ReadString(566612) & _fitState.FPT.LabY
+                x.Labels.XVar = x.Labels.LabelX
+                x.Labels.YVar = x.Labels.LabelY
+                x.Labels.LabelM = StringTable.ReadString(566639) & _fitState.FPT.Model
+                x.Labels.TextLabel1 = ""
+                x.Labels.TextLabel2 = ""
+                x.Labels.GroupLabel = ""
+                x.Labels.GroupValue = ""
                 x.GroupName(1) = ""
-                x.Labels.T = x.Labels.Y & StringTable.ReadString(536181) & x.Labels.X
-                x.Labels.SetTransforms(_dfNumerator, 0, 0)
+                x.Labels.LabelT = x.Labels.LabelY & StringTable.ReadString(536181) & x.Labels.LabelX
+                x.Labels.LoadVariableInfo(_dfNumerator, 0, 0)
                 ' yp has NumRows + 1 slots. Slot 0 is never filled, because points are stored from
                 ' index 1 up to count.
                 Dim yp(x.NumRows) As LegendStructures.PlotArrayType
@@ -284,19 +284,19 @@ Namespace Reporting
                 ca.NumGroups = 1
                 ReDim ca.GroupName(0 To ca.NumGroups)
                 ca.NumRows = _fitState.FPT.NumObs
-                ca.Labels.X = _fitState.FPT.LabTranX
-                ca.Labels.Y = StringTable.ReadString(566612) & _fitState.FPT.LabTranY
-                ca.Labels.XVar = ca.Labels.X
-                ca.Labels.YVar = ca.Labels.Y
-                ca.Labels.M = StringTable.ReadString(566639) & _fitState.FPT.Model
-                ca.Labels.T1 = ""
-                ca.Labels.T2 = ""
-                ca.Labels.G = ""
-                ca.Labels.GV = ""
+                ca.Labels.LabelX = _fitState.FPT.LabTranX
+                ca.Labels.LabelY = StringTable.ReadString(566612) & _fitState.FPT.LabTranY
+                ca.Labels.XVar = ca.Labels.LabelX
+                ca.Labels.YVar = ca.Labels.LabelY
+                ca.Labels.LabelM = StringTable.ReadString(566639) & _fitState.FPT.Model
+                ca.Labels.TextLabel1 = ""
+                ca.Labels.TextLabel2 = ""
+                ca.Labels.GroupLabel = ""
+                ca.Labels.GroupValue = ""
                 ca.GroupName(1) = ""
-                ca.Labels.T = ca.Labels.Y & StringTable.ReadString(536181) & ca.Labels.X
+                ca.Labels.LabelT = ca.Labels.LabelY & StringTable.ReadString(536181) & ca.Labels.LabelX
                 If _fitState.FPT.XTransNo = 6 Then xTran = _dfNumerator Else xTran = 0
-                ca.Labels.SetTransforms(xTran, 0, 0)
+                ca.Labels.LoadVariableInfo(xTran, 0, 0)
                 Dim yp(ca.NumRows) As LegendStructures.PlotArrayType
                 count = 0
                 For row = 1 To _fitState.FPT.NumObs

@@ -338,12 +338,12 @@ ByRef panelForm As ZENDEZO.PanelFrm)
             Fit.FPT.EditInteractive = CInt(PanelObjects(125).V(0))
             Fit.FPT.PlotSubType = PanelObjects(panelIndex).PlotSubType
             Fit.FPT.NumRows = Fit.FPT.NumObs
-            Fit.FPT.Labels.X = Fit.FPT.LabX
-            Fit.FPT.Labels.Y = Fit.FPT.LabY
-            Fit.FPT.Labels.XVar = Fit.FPT.Labels.X
-            Fit.FPT.Labels.YVar = Fit.FPT.Labels.Y
-            Fit.FPT.Labels.T = Fit.FPT.Labels.Y & StringTable.ReadString(536181) & Fit.FPT.Labels.X
-            Fit.FPT.Labels.G = StringTable.ReadString(26756)
+            Fit.FPT.Labels.LabelX = Fit.FPT.LabX
+            Fit.FPT.Labels.LabelY = Fit.FPT.LabY
+            Fit.FPT.Labels.XVar = Fit.FPT.Labels.LabelX
+            Fit.FPT.Labels.YVar = Fit.FPT.Labels.LabelY
+            Fit.FPT.Labels.LabelT = Fit.FPT.Labels.LabelY & StringTable.ReadString(536181) & Fit.FPT.Labels.LabelX
+            Fit.FPT.Labels.GroupLabel = StringTable.ReadString(26756)
             waveList = StringTable.ReadString(1139939)
             For waveNo = 1 To Fit.T.NumWaves
                 waveList &= Fit.T.Wave(waveNo).ToString()
@@ -353,11 +353,11 @@ ByRef panelForm As ZENDEZO.PanelFrm)
             Next
             waveList &= StringTable.ReadString(37224)
             If (Fit.T.Trend = 0) Then
-                Fit.FPT.Labels.M = StringTable.ReadString(566639) & waveList
+                Fit.FPT.Labels.LabelM = StringTable.ReadString(566639) & waveList
             Else
-                Fit.FPT.Labels.M = StringTable.ReadString(1139966) & waveList
+                Fit.FPT.Labels.LabelM = StringTable.ReadString(1139966) & waveList
             End If
-            Fit.FPT.Labels.SetVarNumbers(SpareInt41, SpareInt43, 0)
+            Fit.FPT.Labels.LoadVariableInfo(SpareInt41, SpareInt43, 0)
             Fit.IdWmf = 1
             CurveModels.ShowScatterPlotAgain(Fit, SpareVector2, SpareVector3, PanelObjects(panelIndex).V(0), OwnerPanel)
         End If
@@ -371,16 +371,16 @@ ByRef panelForm As ZENDEZO.PanelFrm)
             Fit.FPT.EditInteractive = CInt(PanelObjects(69).V(0))
             Fit.FPT.PlotSubType = PanelObjects(residPanel).PlotSubType
             Fit.FPT.NumRows = Fit.FPT.NumObs
-            Fit.FPT.Labels.X = Fit.FPT.LabX
-            Fit.FPT.Labels.Y = Fit.FPT.LabTranY
-            Fit.FPT.Labels.XVar = Fit.FPT.Labels.X
-            Fit.FPT.Labels.YVar = Fit.FPT.Labels.Y
-            Fit.FPT.Labels.T = Fit.FPT.Labels.Y & StringTable.ReadString(536181) & Fit.FPT.Labels.X
-            Fit.FPT.Labels.G = StringTable.ReadString(26756)
-            Fit.FPT.Labels.M = StringTable.ReadString(566639) & Fit.FPT.Model
+            Fit.FPT.Labels.LabelX = Fit.FPT.LabX
+            Fit.FPT.Labels.LabelY = Fit.FPT.LabTranY
+            Fit.FPT.Labels.XVar = Fit.FPT.Labels.LabelX
+            Fit.FPT.Labels.YVar = Fit.FPT.Labels.LabelY
+            Fit.FPT.Labels.LabelT = Fit.FPT.Labels.LabelY & StringTable.ReadString(536181) & Fit.FPT.Labels.LabelX
+            Fit.FPT.Labels.GroupLabel = StringTable.ReadString(26756)
+            Fit.FPT.Labels.LabelM = StringTable.ReadString(566639) & Fit.FPT.Model
             xVarNo = If(Fit.FPT.XTransNo = 6, SpareInt41, 0)
             yVarNo = If(Fit.FPT.YTransNo = 6, SpareInt43, 0)
-            Fit.FPT.Labels.SetVarNumbers(xVarNo, yVarNo, 0)
+            Fit.FPT.Labels.LoadVariableInfo(xVarNo, yVarNo, 0)
             Fit.IdWmf = 1
             CurveModels.ShowScatterPlotAgain(Fit, SpareVector2, RowWeights, PanelObjects(residPanel).V(0), OwnerPanel)
         End If
@@ -399,18 +399,18 @@ ByRef panelForm As ZENDEZO.PanelFrm)
             residSettings.NumGroups = 1
             ReDim residSettings.GroupName(residSettings.NumGroups)
             residSettings.NumRows = Fit.FPT.NumObs
-            residSettings.Labels.X = Fit.FPT.LabX
-            residSettings.Labels.Y = StringTable.ReadString(566612) & Fit.FPT.LabY
-            residSettings.Labels.XVar = residSettings.Labels.X
-            residSettings.Labels.YVar = residSettings.Labels.Y
-            residSettings.Labels.M = StringTable.ReadString(566639) & Fit.FPT.Model
-            residSettings.Labels.T1 = ""
-            residSettings.Labels.T2 = ""
-            residSettings.Labels.G = ""
-            residSettings.Labels.GV = ""
+            residSettings.Labels.LabelX = Fit.FPT.LabX
+            residSettings.Labels.LabelY = StringTable.ReadString(566612) & Fit.FPT.LabY
+            residSettings.Labels.XVar = residSettings.Labels.LabelX
+            residSettings.Labels.YVar = residSettings.Labels.LabelY
+            residSettings.Labels.LabelM = StringTable.ReadString(566639) & Fit.FPT.Model
+            residSettings.Labels.TextLabel1 = ""
+            residSettings.Labels.TextLabel2 = ""
+            residSettings.Labels.GroupLabel = ""
+            residSettings.Labels.GroupValue = ""
             residSettings.GroupName(1) = ""
-            residSettings.Labels.T = residSettings.Labels.Y & StringTable.ReadString(536181) & residSettings.Labels.X
-            residSettings.Labels.SetVarNumbers(SpareInt41, 0, 0)
+            residSettings.Labels.LabelT = residSettings.Labels.LabelY & StringTable.ReadString(536181) & residSettings.Labels.LabelX
+            residSettings.Labels.LoadVariableInfo(SpareInt41, 0, 0)
             ReDim points(residSettings.NumRows)
             pointCount = 0
             For row = 1 To Fit.FPT.NumObs
@@ -450,19 +450,19 @@ ByRef panelForm As ZENDEZO.PanelFrm)
             obsSettings.NumGroups = 1
             ReDim obsSettings.GroupName(obsSettings.NumGroups)
             obsSettings.NumRows = Fit.FPT.NumObs
-            obsSettings.Labels.X = Fit.FPT.LabTranX
-            obsSettings.Labels.Y = StringTable.ReadString(566612) & Fit.FPT.LabTranY
-            obsSettings.Labels.XVar = obsSettings.Labels.X
-            obsSettings.Labels.YVar = obsSettings.Labels.Y
-            obsSettings.Labels.M = StringTable.ReadString(566639) & Fit.FPT.Model
-            obsSettings.Labels.T1 = ""
-            obsSettings.Labels.T2 = ""
-            obsSettings.Labels.G = ""
-            obsSettings.Labels.GV = ""
+            obsSettings.Labels.LabelX = Fit.FPT.LabTranX
+            obsSettings.Labels.LabelY = StringTable.ReadString(566612) & Fit.FPT.LabTranY
+            obsSettings.Labels.XVar = obsSettings.Labels.LabelX
+            obsSettings.Labels.YVar = obsSettings.Labels.LabelY
+            obsSettings.Labels.LabelM = StringTable.ReadString(566639) & Fit.FPT.Model
+            obsSettings.Labels.TextLabel1 = ""
+            obsSettings.Labels.TextLabel2 = ""
+            obsSettings.Labels.GroupLabel = ""
+            obsSettings.Labels.GroupValue = ""
             obsSettings.GroupName(1) = ""
-            obsSettings.Labels.T = obsSettings.Labels.Y & StringTable.ReadString(536181) & obsSettings.Labels.X
+            obsSettings.Labels.LabelT = obsSettings.Labels.LabelY & StringTable.ReadString(536181) & obsSettings.Labels.LabelX
             xVarNo2 = If(Fit.FPT.XTransNo = 6, SpareInt41, 0)
-            obsSettings.Labels.SetVarNumbers(xVarNo2, 0, 0)
+            obsSettings.Labels.LoadVariableInfo(xVarNo2, 0, 0)
             ReDim points2(obsSettings.NumRows)
             pointCount2 = 0
             For row2 = 1 To Fit.FPT.NumObs

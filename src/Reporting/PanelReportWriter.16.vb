@@ -37,10 +37,10 @@ Partial Friend NotInheritable Class PanelReportWriter
          .GroupName(1) = "1"
 
 
-         .Labels.G = "1"
-         .Labels.T1 = ""
-         .Labels.T2 = ""
-         .Labels.SetVarIds(0, 0, 0)
+         .Labels.GroupLabel = "1"
+         .Labels.TextLabel1 = ""
+         .Labels.TextLabel2 = ""
+         .Labels.LoadVariableInfo(0, 0, 0)
 
 
          Select Case PlotType
@@ -50,9 +50,9 @@ Partial Friend NotInheritable Class PanelReportWriter
                .NumRows = _model.Nobs
                .Labels.XVar = _model.Mdl.VLab(_model.YPos)
                .Labels.YVar = _model.Mdl.VLab(_model.YPos)
-               .Labels.X = "Predicted"
-               .Labels.Y = "Observed " + .Labels.YVar
-               .Labels.T = "Observed vs Predicted " & .Labels.Y & " versus " + .Labels.X
+               .Labels.LabelX = "Predicted"
+               .Labels.LabelY = "Observed " + .Labels.YVar
+               .Labels.LabelT = "Observed vs Predicted " & .Labels.LabelY & " versus " + .Labels.LabelX
 
 
                .OutMsg = "Observed vs Predicted"
@@ -63,9 +63,9 @@ Partial Friend NotInheritable Class PanelReportWriter
                .NumRows = _model.Nobs
                .Labels.XVar = "Observation Number"
                .Labels.YVar = _model.Mdl.VLab(_model.YPos)
-               .Labels.X = "Observation Number"
-               .Labels.Y = "Observed " + .Labels.YVar
-               .Labels.T = .Labels.Y + " versus " + .Labels.X
+               .Labels.LabelX = "Observation Number"
+               .Labels.LabelY = "Observed " + .Labels.YVar
+               .Labels.LabelT = .Labels.LabelY + " versus " + .Labels.LabelX
 
                .OutMsg = "Row Number vs Observed"
 
@@ -75,9 +75,9 @@ Partial Friend NotInheritable Class PanelReportWriter
                .NumRows = _model.Nobs
                .Labels.XVar = "Leverage"
                .Labels.YVar = _model.Mdl.VLab(_model.YPos)
-               .Labels.X = .Labels.XVar
-               .Labels.Y = "Residual " + .Labels.YVar
-               .Labels.T = .Labels.Y + " versus " + .Labels.X
+               .Labels.LabelX = .Labels.XVar
+               .Labels.LabelY = "Residual " + .Labels.YVar
+               .Labels.LabelT = .Labels.LabelY + " versus " + .Labels.LabelX
 
                .OutMsg = "Leverages vs Residuals"
 
@@ -87,28 +87,28 @@ Partial Friend NotInheritable Class PanelReportWriter
                .NumRows = _model.Nobs
                .Labels.YVar = _model.Mdl.VLab(_model.YPos)
                .Labels.XVar = "Predicted " + .Labels.YVar
-               .Labels.X = .Labels.XVar
-               .Labels.Y = "Observed " + .Labels.YVar
-               .Labels.T = .Labels.Y + " versus " + .Labels.X
+               .Labels.LabelX = .Labels.XVar
+               .Labels.LabelY = "Observed " + .Labels.YVar
+               .Labels.LabelT = .Labels.LabelY + " versus " + .Labels.LabelX
 
                .OutMsg = "Observed vs Predicted "
 
-               .Labels.SetVarIds(_model.Mdl.Vars(_model.YPos).Var.VarNo, 0, 0)
+               .Labels.LoadVariableInfo(_model.Mdl.Vars(_model.YPos).Var.VarNo, 0, 0)
 
             Case 5  'Observed vs Xj
                .NumRows = _model.Nobs
                .Labels.XVar = _model.Mdl.XLab(k)
                .Labels.YVar = _model.Mdl.VLab(_model.YPos)
-               .Labels.X = .Labels.XVar
-               .Labels.Y = "Observed " + .Labels.YVar
-               .Labels.T = .Labels.Y + " versus " + .Labels.X
+               .Labels.LabelX = .Labels.XVar
+               .Labels.LabelY = "Observed " + .Labels.YVar
+               .Labels.LabelT = .Labels.LabelY + " versus " + .Labels.LabelX
 
                .OutMsg = "Observed vs "
 
                ' df is indexed with k shifted by the intercept count. Variable ids are set only
                ' when the term comes from one source variable.
                If _model.Mdl.df(k + _model.Mdl.Intercept).NumVars = 1 Then
-                  .Labels.SetVarIds(_model.Mdl.Vars(_model.Mdl.df(k + _model.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
+                  .Labels.LoadVariableInfo(_model.Mdl.Vars(_model.Mdl.df(k + _model.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
                End If
 
 
@@ -117,14 +117,14 @@ Partial Friend NotInheritable Class PanelReportWriter
                .NumRows = _model.Nobs
                .Labels.XVar = _model.Mdl.XLab(k)
                .Labels.YVar = _model.Mdl.VLab(_model.YPos)
-               .Labels.X = .Labels.XVar
-               .Labels.Y = "Residual " + .Labels.YVar
-               .Labels.T = .Labels.Y + " versus " + .Labels.X
+               .Labels.LabelX = .Labels.XVar
+               .Labels.LabelY = "Residual " + .Labels.YVar
+               .Labels.LabelT = .Labels.LabelY + " versus " + .Labels.LabelX
 
                .OutMsg = "Residual vs "
 
                If _model.Mdl.df(k + _model.Mdl.Intercept).NumVars = 1 Then
-                  .Labels.SetVarIds(_model.Mdl.Vars(_model.Mdl.df(k + _model.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
+                  .Labels.LoadVariableInfo(_model.Mdl.Vars(_model.Mdl.df(k + _model.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
                End If
 
 
@@ -134,14 +134,14 @@ Partial Friend NotInheritable Class PanelReportWriter
                .NumRows = _model.Nobs
                .Labels.XVar = _model.Mdl.XLab(k)
                .Labels.YVar = _model.Mdl.VLab(_model.YPos)
-               .Labels.X = .Labels.XVar
-               .Labels.Y = "Elements of Y " + .Labels.YVar
-               .Labels.T = .Labels.Y + " versus " + .Labels.X
+               .Labels.LabelX = .Labels.XVar
+               .Labels.LabelY = "Elements of Y " + .Labels.YVar
+               .Labels.LabelT = .Labels.LabelY + " versus " + .Labels.LabelX
 
                .OutMsg = "Elements of Y vs "
 
                If _model.Mdl.df(k + _model.Mdl.Intercept).NumVars = 1 Then
-                  .Labels.SetVarIds(_model.Mdl.Vars(_model.Mdl.df(k + _model.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
+                  .Labels.LoadVariableInfo(_model.Mdl.Vars(_model.Mdl.df(k + _model.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
                End If
 
 
@@ -149,9 +149,9 @@ Partial Friend NotInheritable Class PanelReportWriter
                .NumRows = _model.Nobs
                .Labels.XVar = _model.Mdl.XLab(k)
                .Labels.YVar = _model.Mdl.VLab(_model.YPos)
-               .Labels.X = .Labels.XVar
-               .Labels.Y = .Labels.YVar
-               .Labels.T = .Labels.Y + " versus " + .Labels.X
+               .Labels.LabelX = .Labels.XVar
+               .Labels.LabelY = .Labels.YVar
+               .Labels.LabelT = .Labels.LabelY + " versus " + .Labels.LabelX
 
                .OutMsg = "Partial Regression XJ vs Y Plots"
                Dim ColId As Integer = 0
@@ -161,7 +161,7 @@ Partial Friend NotInheritable Class PanelReportWriter
                If _model.Mdl.df(k + _model.Mdl.Intercept).NumVars = 1 Then
                   ColId = _model.Mdl.Vars(_model.Mdl.df(k + _model.Mdl.Intercept).VarId(1)).Var.VarNo
                End If
-               .Labels.SetVarIds(ColId, _model.Mdl.Vars(_model.YPos).Var.VarNo, 0)
+               .Labels.LoadVariableInfo(ColId, _model.Mdl.Vars(_model.YPos).Var.VarNo, 0)
 
 
          End Select

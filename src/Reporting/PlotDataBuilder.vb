@@ -230,15 +230,15 @@ L2:
 				Next
 				.Labels.XVar = xLabel
 				.Labels.YVar = yLabel
-				.Labels.T = StringTable.ReadString(935230) & .Labels.XVar & StringTable.ReadString(536181) & .Labels.YVar
+				.Labels.LabelT = StringTable.ReadString(935230) & .Labels.XVar & StringTable.ReadString(536181) & .Labels.YVar
 				.DataLabelVar = 0
-				.Labels.X = .Labels.XVar
-				.Labels.Y = .Labels.YVar
-				.Labels.T1 = ""
-				.Labels.T2 = ""
-				.Labels.G = groupLabel
-				.OutMsg = .Labels.T
-				.Labels.SetVarFormats(xVarNo, 0, 0)
+				.Labels.LabelX = .Labels.XVar
+				.Labels.LabelY = .Labels.YVar
+				.Labels.TextLabel1 = ""
+				.Labels.TextLabel2 = ""
+				.Labels.GroupLabel = groupLabel
+				.OutMsg = .Labels.LabelT
+				.Labels.LoadVariableInfo(xVarNo, 0, 0)
 				With panelObjs(18)
 					parms.PlotSubType = .PlotSubType
 					parms.ShowRadiusPct = .ShowRadiusPct

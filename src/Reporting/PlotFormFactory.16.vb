@@ -8,7 +8,7 @@ Partial Module PlotFormFactory
     Public Sub InitScatterPlotData(ByRef limits As LegendStructures.DataLimitsType, ByRef plotInput As LegendStructures.ScatterPlotInType)
         Select Case plotInput.ScatterParms.PlotSubType
             Case 22
-                plotInput.ScatterParms.Labels.Clear()
+                plotInput.ScatterParms.Labels.LoadLabels()
                 plotInput.ScatterParms.NumGroups = 5
                 plotInput.ScatterParms.NumRows = 20
                 ' XYData and GroupName are used from index 1, so index 0 stays empty. The 20 rows
@@ -46,7 +46,7 @@ Partial Module PlotFormFactory
                 ' Rows are numbered consecutively across groups: 3 groups of 4 points fill rows
                 ' 1..12, and group 2 takes rows 5..8.
                 plotInput.ScatterParms.NumRows = limits.NumGroups * limits.NumPointsPerGroup
-                plotInput.ScatterParms.Labels.Clear()
+                plotInput.ScatterParms.Labels.LoadLabels()
                 ReDim plotInput.XYData(plotInput.ScatterParms.NumRows)
                 Dim xMin As Double
                 Dim xMax As Double
@@ -95,7 +95,7 @@ Partial Module PlotFormFactory
     Public Sub InitScatterPlotErrorData(ByRef limits As LegendStructures.DataLimitsType, ByRef plotInput As LegendStructures.ScatterPlotInType)
         plotInput.ScatterParms.NumGroups = limits.NumGroups
         plotInput.ScatterParms.NumRows = limits.NumGroups * limits.NumPointsPerGroup
-        plotInput.ScatterParms.Labels.Clear()
+        plotInput.ScatterParms.Labels.LoadLabels()
         ReDim plotInput.XYData(plotInput.ScatterParms.NumRows)
         Dim xMin As Double
         Dim xMax As Double

@@ -239,18 +239,18 @@ Namespace Reporting
                 ' The extra title text is added only when an axis both has real bars and shows
                 ' them.
                 If (yHasBars = True And plot.YErrBar.ShowErrorBars = 1) Or (xHasBars = True And plot.XErrBar.ShowErrorBars = 1) Then
-                    plotIn.ScatterParms.Labels.T = plotIn.ScatterParms.Labels.T & StringTable.ReadString(573911)
+                    plotIn.ScatterParms.Labels.LabelT = plotIn.ScatterParms.Labels.LabelT & StringTable.ReadString(573911)
                 End If
                 ' T1 is rebuilt from scratch on each call rather than appended to.
-                plotIn.ScatterParms.Labels.T1 = ""
+                plotIn.ScatterParms.Labels.TextLabel1 = ""
                 If plotIn.ScatterParms.Labels.YErr <> "" Then
-                    plotIn.ScatterParms.Labels.T1 = plotIn.ScatterParms.Labels.Y & StringTable.ReadString(573944) & yErrLabel
+                    plotIn.ScatterParms.Labels.TextLabel1 = plotIn.ScatterParms.Labels.LabelY & StringTable.ReadString(573944) & yErrLabel
                 End If
                 If plotIn.ScatterParms.Labels.XErr <> "" Then
                     ' The separator is inserted only when the Y part came first, so an X-only
                     ' label has no leading separator.
-                    plotIn.ScatterParms.Labels.T1 = plotIn.ScatterParms.Labels.T1 & If(plotIn.ScatterParms.Labels.T1 <> "", Values.SecondaryText & StringTable.ReadString(50523), "")
-                    plotIn.ScatterParms.Labels.T1 = plotIn.ScatterParms.Labels.T1 & plotIn.ScatterParms.Labels.X & StringTable.ReadString(573944) & xErrLabel
+                    plotIn.ScatterParms.Labels.TextLabel1 = plotIn.ScatterParms.Labels.TextLabel1 & If(plotIn.ScatterParms.Labels.TextLabel1 <> "", Values.SecondaryText & StringTable.ReadString(50523), "")
+                    plotIn.ScatterParms.Labels.TextLabel1 = plotIn.ScatterParms.Labels.TextLabel1 & plotIn.ScatterParms.Labels.LabelX & StringTable.ReadString(573944) & xErrLabel
                 End If
             End If
         End Sub

@@ -17,7 +17,7 @@ Module PlotPresets
         plotInput.SpInParms.NumGroups = limits.NumGroups
         ' For example, 6 groups of 5 points give NumRows 30.
         plotInput.SpInParms.NumRows = limits.NumGroups * limits.NumPointsPerGroup
-        plotInput.SpInParms.Labels.Initialize()
+        plotInput.SpInParms.Labels.LoadLabels()
         ' XYData gets NumRows + 1 slots. Rows are written to indexes 1 to NumRows, and index 0 is
         ' left at its default. When NumRows is 0, only index 0 exists and the loops below do
         ' nothing.
@@ -2397,7 +2397,7 @@ Module PlotPresets
             LCRet = (LCRet & (LCRetCode & GridLine2(0).Serialize))
             LCRet = (LCRet & (LCRetCode & GridLine2(1).Serialize))
             LCRet = (LCRet & (LCRetCode & Labs.SerializeFourTitles))
-            LCRet = (LCRet & (LCRetCode & Legend.Serialize))
+            LCRet = (LCRet & (LCRetCode & Legend.ToFingerprint))
             LCRet = (LCRet & (LCRetCode & Meta.Serialize))
 
             ' NumPaintListBoxOrder + 1 entries are written, index 0 included.

@@ -260,18 +260,18 @@ Partial Module PlotRenderer3
         ' is still overwritten.
         Select Case SpInParms.GraphicsInitType
             Case 0, 1, 2
-                ListSamples.ReplaceIfContains(TextLine.Text, "{T}", SpInParms.Labels.T)
-                ListSamples.ReplaceIfContains(TextLine.Text, "{T1}", SpInParms.Labels.T1)
-                ListSamples.ReplaceIfContains(TextLine.Text, "{T2}", SpInParms.Labels.T2)
-                ListSamples.ReplaceIfContains(TextLine.Text, "{T3}", SpInParms.Labels.T3)
-                ListSamples.ReplaceIfContains(TextLine.Text, "{T4}", SpInParms.Labels.T4)
+                ListSamples.ReplaceIfContains(TextLine.Text, "{T}", SpInParms.Labels.LabelT)
+                ListSamples.ReplaceIfContains(TextLine.Text, "{T1}", SpInParms.Labels.TextLabel1)
+                ListSamples.ReplaceIfContains(TextLine.Text, "{T2}", SpInParms.Labels.TextLabel2)
+                ListSamples.ReplaceIfContains(TextLine.Text, "{T3}", SpInParms.Labels.TextLabel3)
+                ListSamples.ReplaceIfContains(TextLine.Text, "{T4}", SpInParms.Labels.TextLabel4)
                 Dim S As String
                 ' In VB a Nothing string equals "", so XVar falls back to X when it is either
                 ' empty or Nothing. The same holds for YVar, DateValue and TimeValue below.
                 If SpInParms.Labels.XVar <> "" Then
                     S = SpInParms.Labels.XVar
                 Else
-                    S = SpInParms.Labels.X
+                    S = SpInParms.Labels.LabelX
                 End If
                 ListSamples.ReplaceIfContains(TextLine.Text, "{X}", S)
                 ListSamples.ReplaceIfContains(TextLine.Text, "{RX}", S)
@@ -281,21 +281,21 @@ Partial Module PlotRenderer3
                 If SpInParms.Labels.YVar <> "" Then
                     S = SpInParms.Labels.YVar
                 Else
-                    S = SpInParms.Labels.Y
+                    S = SpInParms.Labels.LabelY
                 End If
                 ListSamples.ReplaceIfContains(TextLine.Text, "{Y}", S)
                 ListSamples.ReplaceIfContains(TextLine.Text, "{RY}", S)
                 ListSamples.ReplaceIfContains(TextLine.Text, "{YERR}", SpInParms.Labels.YErr)
                 ListSamples.ReplaceIfContains(TextLine.Text, "{Y-ERR}", SpInParms.Labels.YErr)
                 ListSamples.ReplaceIfContains(TextLine.Text, "{YErr}", SpInParms.Labels.YErr)
-                ListSamples.ReplaceIfContains(TextLine.Text, StringTable.ReadString(573466), SpInParms.Labels.X)
-                ListSamples.ReplaceIfContains(TextLine.Text, StringTable.ReadString(573473), SpInParms.Labels.Y)
-                ListSamples.ReplaceIfContains(TextLine.Text, "{Z}", SpInParms.Labels.Z)
+                ListSamples.ReplaceIfContains(TextLine.Text, StringTable.ReadString(573466), SpInParms.Labels.LabelX)
+                ListSamples.ReplaceIfContains(TextLine.Text, StringTable.ReadString(573473), SpInParms.Labels.LabelY)
+                ListSamples.ReplaceIfContains(TextLine.Text, "{Z}", SpInParms.Labels.LabelZ)
 
-                ListSamples.ReplaceIfContains(TextLine.Text, "{A}", SpInParms.Labels.A)
-                ListSamples.ReplaceIfContains(TextLine.Text, "{B}", SpInParms.Labels.B)
-                ListSamples.ReplaceIfContains(TextLine.Text, "{C}", SpInParms.Labels.C)
-                ListSamples.ReplaceIfContains(TextLine.Text, "{D}", SpInParms.Labels.D)
+                ListSamples.ReplaceIfContains(TextLine.Text, "{A}", SpInParms.Labels.LabelA)
+                ListSamples.ReplaceIfContains(TextLine.Text, "{B}", SpInParms.Labels.LabelB)
+                ListSamples.ReplaceIfContains(TextLine.Text, "{C}", SpInParms.Labels.CaptionLabel)
+                ListSamples.ReplaceIfContains(TextLine.Text, "{D}", SpInParms.Labels.FooterLabel)
                 ' Today's date is formatted by the current culture, so the text differs between
                 ' machines.
                 Dim TW As String = CStr(Today)
@@ -307,21 +307,21 @@ Partial Module PlotRenderer3
                 End If
                 ListSamples.ReplaceIfContains(TextLine.Text, "{DATE}", DV)
                 ListSamples.ReplaceIfContains(TextLine.Text, "{DIST}", SpInParms.Labels.Distribution)
-                ListSamples.ReplaceIfContains(TextLine.Text, "{G}", SpInParms.Labels.G)
-                ListSamples.ReplaceIfContains(TextLine.Text, "{GV}", SpInParms.Labels.GV)
-                ListSamples.ReplaceIfContains(TextLine.Text, "{H}", SpInParms.Labels.H)
-                ListSamples.ReplaceIfContains(TextLine.Text, "{L}", SpInParms.Labels.L)
-                ListSamples.ReplaceIfContains(TextLine.Text, "{LSL}", SpInParms.Labels.L)
+                ListSamples.ReplaceIfContains(TextLine.Text, "{G}", SpInParms.Labels.GroupLabel)
+                ListSamples.ReplaceIfContains(TextLine.Text, "{GV}", SpInParms.Labels.GroupValue)
+                ListSamples.ReplaceIfContains(TextLine.Text, "{H}", SpInParms.Labels.HeaderLabel)
+                ListSamples.ReplaceIfContains(TextLine.Text, "{L}", SpInParms.Labels.LabelL)
+                ListSamples.ReplaceIfContains(TextLine.Text, "{LSL}", SpInParms.Labels.LabelL)
                 ListSamples.ReplaceIfContains(TextLine.Text, "{MIDX}", SpInParms.Labels.MidX)
                 ListSamples.ReplaceIfContains(TextLine.Text, "{MIDY}", SpInParms.Labels.MidY)
-                ListSamples.ReplaceIfContains(TextLine.Text, "{M}", SpInParms.Labels.M)
+                ListSamples.ReplaceIfContains(TextLine.Text, "{M}", SpInParms.Labels.LabelM)
                 ListSamples.ReplaceIfContains(TextLine.Text, "{MODEL}", SpInParms.Labels.Model)
-                ListSamples.ReplaceIfContains(TextLine.Text, "{M1}", SpInParms.Labels.m1)
-                ListSamples.ReplaceIfContains(TextLine.Text, "{M2}", SpInParms.Labels.m2)
-                ListSamples.ReplaceIfContains(TextLine.Text, "{R}", SpInParms.Labels.R)
-                ListSamples.ReplaceIfContains(TextLine.Text, "{W}", SpInParms.Labels.W)
-                ListSamples.ReplaceIfContains(TextLine.Text, "{L}", SpInParms.Labels.L)
-                ListSamples.ReplaceIfContains(TextLine.Text, "{LCL}", SpInParms.Labels.L)
+                ListSamples.ReplaceIfContains(TextLine.Text, "{M1}", SpInParms.Labels.MinLabel)
+                ListSamples.ReplaceIfContains(TextLine.Text, "{M2}", SpInParms.Labels.MaxLabel)
+                ListSamples.ReplaceIfContains(TextLine.Text, "{R}", SpInParms.Labels.LabelR)
+                ListSamples.ReplaceIfContains(TextLine.Text, "{W}", SpInParms.Labels.LabelW)
+                ListSamples.ReplaceIfContains(TextLine.Text, "{L}", SpInParms.Labels.LabelL)
+                ListSamples.ReplaceIfContains(TextLine.Text, "{LCL}", SpInParms.Labels.LabelL)
                 Dim TimeTemp As String
                 TimeTemp = CStr(TimeOfDay)
                 Dim Tstr As String

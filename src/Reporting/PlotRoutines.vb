@@ -48,23 +48,23 @@ Module PlotRoutines
                 If ParmData.DataType = 2 Then
                     SpInParms.Labels.YVar = ParmData.LabTranY
                     SpInParms.Labels.XVar = ParmData.LabTranX
-                    SpInParms.Labels.Fill(0, 0, 0)
+                    SpInParms.Labels.LoadVariableInfo(0, 0, 0)
                 Else
                     SpInParms.Labels.YVar = ParmData.LabY
                     SpInParms.Labels.XVar = ParmData.LabX
-                    SpInParms.Labels.Fill(ParmData.XVar, 0, 0)
+                    SpInParms.Labels.LoadVariableInfo(ParmData.XVar, 0, 0)
                 End If
 
-                SpInParms.Labels.X = SpInParms.Labels.XVar
-                SpInParms.Labels.Y = " " + SpInParms.Labels.YVar
-                SpInParms.Labels.M = " " & ParmData.Model
-                SpInParms.Labels.T1 = ""
-                SpInParms.Labels.T2 = ""
-                SpInParms.Labels.G = ""
-                SpInParms.Labels.GV = ""
+                SpInParms.Labels.LabelX = SpInParms.Labels.XVar
+                SpInParms.Labels.LabelY = " " + SpInParms.Labels.YVar
+                SpInParms.Labels.LabelM = " " & ParmData.Model
+                SpInParms.Labels.TextLabel1 = ""
+                SpInParms.Labels.TextLabel2 = ""
+                SpInParms.Labels.GroupLabel = ""
+                SpInParms.Labels.GroupValue = ""
                 SpInParms.GroupName(1) = ""
-                SpInParms.Labels.T = SpInParms.Labels.Y + " vs " + SpInParms.Labels.X
-                SpInParms.OutMsg = "Select Curve for Further Analysis for: " + SpInParms.Labels.T
+                SpInParms.Labels.LabelT = SpInParms.Labels.LabelY + " vs " + SpInParms.Labels.LabelX
+                SpInParms.OutMsg = "Select Curve for Further Analysis for: " + SpInParms.Labels.LabelT
 
                 'load up the points
                 SI = 0

@@ -1362,7 +1362,7 @@ Namespace Reporting
         s = s & del & GridLine2(0).Serialize
         s = s & del & GridLine2(1).Serialize
         s = s & del & Labs.SerializeFourTitles
-        s = s & del & Legend.Serialize
+        s = s & del & Legend.ToFingerprint
         s = s & del & LegendBP.Serialize
         s = s & del & Meta.Serialize
         ' Writes NumOrder + 1 values, so Order must have at least that many entries.
@@ -2505,7 +2505,7 @@ Namespace Reporting
         s = s & del & GridLine2(0).Serialize
         s = s & del & GridLine2(1).Serialize
         s = s & del & Labs.SerializeFourTitles
-        s = s & del & Legend.Serialize
+        s = s & del & Legend.ToFingerprint
         s = s & del & LegendBP.Serialize
         s = s & del & Meta.Serialize
         For ii As Integer = 0 To NumOrder

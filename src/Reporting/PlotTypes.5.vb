@@ -33,7 +33,7 @@ Partial Module PlotTypes
             .NumGroups = limits.NumGroups
             ' For example, 3 groups of 10 points gives 30 rows.
             .NumRows = limits.NumGroups * limits.NumPointsPerGroup
-            .Labels.Clear()
+            .Labels.LoadLabels()
 
             'added 1 to the array size 
             ReDim plotInput.XYData(.NumRows)

@@ -264,7 +264,7 @@ Partial Module PlotTypes
             S1 = S1 & Def & GridLine2(0).Serialize()
             S1 = S1 & Def & GridLine2(1).Serialize()
             S1 = S1 & Def & Labs.SerializeFourTitles()
-            S1 = S1 & Def & Legend.Serialize()
+            S1 = S1 & Def & Legend.ToFingerprint()
             S1 = S1 & Def & Meta.Serialize()
             ' Inclusive bound, as when reading. PaintListBoxOrder must have at least
             ' NumPaintListBoxOrder + 1 elements.

@@ -953,8 +953,8 @@ Namespace Reporting
 
                     ' T is replaced by the heading part alone, and TitleAddText is appended to the
                     ' detail line.
-                    sp.Labels.T = sp.Labels.T1
-                    sp.Labels.T2 = sp.Labels.T2 + PlotTypePass.TitleAddText
+                    sp.Labels.LabelT = sp.Labels.TextLabel1
+                    sp.Labels.TextLabel2 = sp.Labels.TextLabel2 + PlotTypePass.TitleAddText
 
                     Call PlotRenderer3.ShowScatterPlotDialog(sp, LocP, VarListId, VariableList, prefix, cpanel)
 
@@ -1687,25 +1687,25 @@ Namespace Reporting
                 pretitle1 = Trim(pretitle2) & StringTable.ReadString(50523) & Trim(starty)
             End If
             'titles
-            sp.Labels.T = Trim(pretitle1)
-            sp.Labels.T1 = Trim(pretitle2)
-            sp.Labels.T2 = Trim(starty)
+            sp.Labels.LabelT = Trim(pretitle1)
+            sp.Labels.TextLabel1 = Trim(pretitle2)
+            sp.Labels.TextLabel2 = Trim(starty)
             ' Axis labels
-            sp.Labels.X = xaxis1
-            sp.Labels.Y = yaxis
-            sp.Labels.G = leg1
+            sp.Labels.LabelX = xaxis1
+            sp.Labels.LabelY = yaxis
+            sp.Labels.GroupLabel = leg1
             Select Case PlotTypePass.PlotSubType
                 Case ZENDEZO.EnumsFromPASS._ScatPlotSubType.Flat_2D
-                    sp.Labels.Z = leg1
+                    sp.Labels.LabelZ = leg1
                 Case ZENDEZO.EnumsFromPASS._ScatPlotSubType.Var3_3D
-                    sp.Labels.Z = zaxis1
+                    sp.Labels.LabelZ = zaxis1
                     If (PlotTypePass.DisplayTotalN <> 0) Then
-                        sp.Labels.G = If(PlotTypePass.iYAxisParm = PlotTypePass.iN1, PlotTypePass.TotalNTitle, yaxis)
+                        sp.Labels.GroupLabel = If(PlotTypePass.iYAxisParm = PlotTypePass.iN1, PlotTypePass.TotalNTitle, yaxis)
                     Else
-                        sp.Labels.G = yaxis
+                        sp.Labels.GroupLabel = yaxis
                     End If
                 Case Else    ' Var4_3D
-                    sp.Labels.Z = zaxis1
+                    sp.Labels.LabelZ = zaxis1
             End Select
         End Sub
 
@@ -2046,26 +2046,26 @@ Namespace Reporting
                 nums = Trim(readabletitle1) & StringTable.ReadString(50523) & Trim(readabletitle_t2)
             End If
             'titles
-            sp.Labels.T = Trim(nums)
-            sp.Labels.T1 = Trim(readabletitle1)
-            sp.Labels.T2 = Trim(readabletitle_t2)
+            sp.Labels.LabelT = Trim(nums)
+            sp.Labels.TextLabel1 = Trim(readabletitle1)
+            sp.Labels.TextLabel2 = Trim(readabletitle_t2)
             nums = ""
             ' Axis labels
-            sp.Labels.X = PlotTypePass.LabelIdStr(PlotTypePass.iXAxisParm)
-            sp.Labels.Y = PlotTypePass.LabelIdStr(PlotTypePass.iYAxisParm)
-            sp.Labels.G = PlotTypePass.LabelIdStr(PlotTypePass.iLegendParm)
+            sp.Labels.LabelX = PlotTypePass.LabelIdStr(PlotTypePass.iXAxisParm)
+            sp.Labels.LabelY = PlotTypePass.LabelIdStr(PlotTypePass.iYAxisParm)
+            sp.Labels.GroupLabel = PlotTypePass.LabelIdStr(PlotTypePass.iLegendParm)
             Select Case PlotTypePass.PlotSubType
                 Case ZENDEZO.EnumsFromPASS._ScatPlotSubType.Flat_2D
-                    sp.Labels.Z = PlotTypePass.LabelIdStr(PlotTypePass.iLegendParm)
+                    sp.Labels.LabelZ = PlotTypePass.LabelIdStr(PlotTypePass.iLegendParm)
                 Case ZENDEZO.EnumsFromPASS._ScatPlotSubType.Var3_3D
-                    sp.Labels.Z = PlotTypePass.LabelIdStr(PlotTypePass.iZAxisParm)
+                    sp.Labels.LabelZ = PlotTypePass.LabelIdStr(PlotTypePass.iZAxisParm)
                     If (PlotTypePass.DisplayTotalN <> 0) Then
-                        sp.Labels.G = If(PlotTypePass.iYAxisParm = PlotTypePass.iN1, PlotTypePass.TotalNTitle, PlotTypePass.LabelIdStr(PlotTypePass.iYAxisParm))
+                        sp.Labels.GroupLabel = If(PlotTypePass.iYAxisParm = PlotTypePass.iN1, PlotTypePass.TotalNTitle, PlotTypePass.LabelIdStr(PlotTypePass.iYAxisParm))
                     Else
-                        sp.Labels.G = PlotTypePass.LabelIdStr(PlotTypePass.iYAxisParm)
+                        sp.Labels.GroupLabel = PlotTypePass.LabelIdStr(PlotTypePass.iYAxisParm)
                     End If
                 Case Else    ' Var4_3D
-                    sp.Labels.Z = PlotTypePass.LabelIdStr(PlotTypePass.iZAxisParm)
+                    sp.Labels.LabelZ = PlotTypePass.LabelIdStr(PlotTypePass.iZAxisParm)
             End Select
         End Sub
 

@@ -25,7 +25,7 @@ Partial Public Structure ContourPlotType
       PlotRenderer3.ResetAxisParams(3, Axis)
       ReDim GridLine1(1)
       ReDim GridLine2(1)
-      Legend.AllocateArrays()
+      Legend.InitializeMargins()
       Labs.AllocateArrays()
       PlotData.InitArrays()
       Meta.AllocateArrays()
@@ -69,7 +69,7 @@ Partial Public Structure ContourPlotType
       K = K + 1
       Labs.Parse(TSA(K))
       K = K + 1
-      Legend.Parse(3, TSA(K), 17)
+      Legend.LoadLegend(3, TSA(K), 17)
       K = K + 1
       LegendValueFormat.LoadFromText(TSA(K))
       K = K + 1
@@ -152,7 +152,7 @@ Partial Public Structure ContourPlotType
       S2 = S2 & S1 & GridLine2(0).Serialize()
       S2 = S2 & S1 & GridLine2(1).Serialize()
       S2 = S2 & S1 + Labs.Serialize()
-      S2 = S2 & S1 + Legend.Serialize()
+      S2 = S2 & S1 + Legend.ToFingerprint()
       S2 = S2 & S1 + LegendValueFormat.Serialize()
       S2 = S2 & S1 + Meta.Serialize()
       For I = 0 To NumOrder

@@ -160,11 +160,11 @@ Namespace Reporting
                 SpInParams.NumGroups = 1
                 SpInParams.GroupName = New String(1) {}
                 SpInParams.GroupName(1) = StringTable.ReadString(121486)
-                SpInParams.Labels.G = StringTable.ReadString(121486)
+                SpInParams.Labels.GroupLabel = StringTable.ReadString(121486)
                 ChartSettings.XLabel = Regression.Collab(Regression.XPartition)
                 ChartSettings.YLabel = Regression.Collab(Regression.YPartition)
-                SpInParams.Labels.T1 = ""
-                SpInParams.Labels.T2 = ""
+                SpInParams.Labels.TextLabel1 = ""
+                SpInParams.Labels.TextLabel2 = ""
                 SpInParams.Alpha = SignificanceLevel
                 SpInParams.NoInt = Regression.NoIntercept
                 SpInParams.Labels.XVar = ChartSettings.XLabel
@@ -174,10 +174,10 @@ Namespace Reporting
                 If PanelObjects(41).V(0) <> 0 Then
                     SpInParams.NumRows = Regression.NRowsEst
                     SpInParams.EditInteractive = PanelObjects(72).V(0)
-                    SpInParams.Labels.X = ChartSettings.XLabel
-                    SpInParams.Labels.Y = ChartSettings.YLabel
-                    SpInParams.Labels.T = SpInParams.Labels.Y & StringTable.ReadString(566694) & SpInParams.Labels.X
-                    SpInParams.Labels.SetVariables(Regression.XVariableIndex, Regression.YVariableIndex, 0)
+                    SpInParams.Labels.LabelX = ChartSettings.XLabel
+                    SpInParams.Labels.LabelY = ChartSettings.YLabel
+                    SpInParams.Labels.LabelT = SpInParams.Labels.LabelY & StringTable.ReadString(566694) & SpInParams.Labels.LabelX
+                    SpInParams.Labels.LoadVariableInfo(Regression.XVariableIndex, Regression.YVariableIndex, 0)
                     With PanelObjects(71)
                         SpInParams.PlotSubType = .PlotSubType
                         SpInParams.ShowRadiusPct = .ShowRadiusPct
@@ -190,10 +190,10 @@ Namespace Reporting
                 If PanelObjects(42).V(0) <> 0 Then
                     SpInParams.EditInteractive = PanelObjects(76).V(0)
                     SpInParams.NumRows = Regression.NRowsEst
-                    SpInParams.Labels.X = ChartSettings.XLabel
-                    SpInParams.Labels.Y = StringTable.ReadString(566612) & ChartSettings.YLabel
-                    SpInParams.Labels.T = SpInParams.Labels.Y & StringTable.ReadString(566694) & SpInParams.Labels.X
-                    SpInParams.Labels.SetVariables(Regression.XVariableIndex, 0, 0)
+                    SpInParams.Labels.LabelX = ChartSettings.XLabel
+                    SpInParams.Labels.LabelY = StringTable.ReadString(566612) & ChartSettings.YLabel
+                    SpInParams.Labels.LabelT = SpInParams.Labels.LabelY & StringTable.ReadString(566694) & SpInParams.Labels.LabelX
+                    SpInParams.Labels.LoadVariableInfo(Regression.XVariableIndex, 0, 0)
                     ' The plot arrays are 1-based, so index 0 is left unused. Each point takes its
                     ' other fields from the matching PlotPoints entry, and only Y is replaced,
                     ' here with the raw residual.
@@ -216,10 +216,10 @@ Namespace Reporting
                 If PanelObjects(43).V(0) <> 0 Then
                     SpInParams.EditInteractive = PanelObjects(65).V(0)
                     SpInParams.NumRows = Regression.NRowsEst
-                    SpInParams.Labels.X = ChartSettings.XLabel
-                    SpInParams.Labels.Y = StringTable.ReadString(981165) & ChartSettings.YLabel & StringTable.ReadString(981188)
-                    SpInParams.Labels.T = SpInParams.Labels.Y & StringTable.ReadString(566694) & SpInParams.Labels.X
-                    SpInParams.Labels.SetVariables(Regression.XVariableIndex, 0, 0)
+                    SpInParams.Labels.LabelX = ChartSettings.XLabel
+                    SpInParams.Labels.LabelY = StringTable.ReadString(981165) & ChartSettings.YLabel & StringTable.ReadString(981188)
+                    SpInParams.Labels.LabelT = SpInParams.Labels.LabelY & StringTable.ReadString(566694) & SpInParams.Labels.LabelX
+                    SpInParams.Labels.LoadVariableInfo(Regression.XVariableIndex, 0, 0)
                     ReDim absResidPoints(SpInParams.NumRows)
                     For absResidIndex = 1 To SpInParams.NumRows
                         absResidPoints(absResidIndex) = CType(PlotPoints(absResidIndex).Clone(), LegendStructures.PlotArrayType)
@@ -239,10 +239,10 @@ Namespace Reporting
                 If PanelObjects(44).V(0) <> 0 Then
                     SpInParams.EditInteractive = PanelObjects(111).V(0)
                     SpInParams.NumRows = Regression.NRowsEst
-                    SpInParams.Labels.X = ChartSettings.XLabel
-                    SpInParams.Labels.Y = StringTable.ReadString(981246) & ChartSettings.YLabel & StringTable.ReadString(37224)
-                    SpInParams.Labels.T = SpInParams.Labels.Y & StringTable.ReadString(566694) & SpInParams.Labels.X
-                    SpInParams.Labels.SetVariables(Regression.XVariableIndex, 0, 0)
+                    SpInParams.Labels.LabelX = ChartSettings.XLabel
+                    SpInParams.Labels.LabelY = StringTable.ReadString(981246) & ChartSettings.YLabel & StringTable.ReadString(37224)
+                    SpInParams.Labels.LabelT = SpInParams.Labels.LabelY & StringTable.ReadString(566694) & SpInParams.Labels.LabelX
+                    SpInParams.Labels.LoadVariableInfo(Regression.XVariableIndex, 0, 0)
                     ReDim studentPoints(SpInParams.NumRows)
                     For studentIndex = 1 To SpInParams.NumRows
                         studentPoints(studentIndex) = CType(PlotPoints(studentIndex).Clone(), LegendStructures.PlotArrayType)
@@ -261,10 +261,10 @@ Namespace Reporting
                 If PanelObjects(45).V(0) <> 0 Then
                     SpInParams.EditInteractive = PanelObjects(115).V(0)
                     SpInParams.NumRows = Regression.NRowsEst
-                    SpInParams.Labels.X = StringTable.ReadString(10584)
-                    SpInParams.Labels.Y = StringTable.ReadString(981312) & ChartSettings.YLabel & StringTable.ReadString(37224)
-                    SpInParams.Labels.T = SpInParams.Labels.Y & StringTable.ReadString(566694) & SpInParams.Labels.X
-                    SpInParams.Labels.SetVariables(0, 0, 0)
+                    SpInParams.Labels.LabelX = StringTable.ReadString(10584)
+                    SpInParams.Labels.LabelY = StringTable.ReadString(981312) & ChartSettings.YLabel & StringTable.ReadString(37224)
+                    SpInParams.Labels.LabelT = SpInParams.Labels.LabelY & StringTable.ReadString(566694) & SpInParams.Labels.LabelX
+                    SpInParams.Labels.LoadVariableInfo(0, 0, 0)
                     ReDim orderPoints(SpInParams.NumRows)
                     For orderIndex = 1 To SpInParams.NumRows
                         orderPoints(orderIndex) = CType(PlotPoints(orderIndex).Clone(), LegendStructures.PlotArrayType)
@@ -288,10 +288,10 @@ Namespace Reporting
                     ' give 9 points, the last pairing residuals 9 and 10. A single row gives no
                     ' points.
                     SpInParams.NumRows = Regression.NRowsEst - 1
-                    SpInParams.Labels.X = StringTable.ReadString(981386)
-                    SpInParams.Labels.Y = StringTable.ReadString(981312) & ChartSettings.YLabel & StringTable.ReadString(37224)
-                    SpInParams.Labels.T = SpInParams.Labels.Y & StringTable.ReadString(566694) & SpInParams.Labels.X
-                    SpInParams.Labels.SetVariables(0, 0, 0)
+                    SpInParams.Labels.LabelX = StringTable.ReadString(981386)
+                    SpInParams.Labels.LabelY = StringTable.ReadString(981312) & ChartSettings.YLabel & StringTable.ReadString(37224)
+                    SpInParams.Labels.LabelT = SpInParams.Labels.LabelY & StringTable.ReadString(566694) & SpInParams.Labels.LabelX
+                    SpInParams.Labels.LoadVariableInfo(0, 0, 0)
                     ReDim lagPoints(SpInParams.NumRows)
                     For lagIndex = 1 To SpInParams.NumRows
                         nextIndex = lagIndex + 1

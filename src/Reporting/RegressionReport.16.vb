@@ -33,93 +33,93 @@ Partial Friend NotInheritable Class RegressionReport
         parms.GroupName(1) = StringTable.ReadString(121486)
         '
         'General labels
-        parms.Labels.G = StringTable.ReadString(121486)
-        parms.Labels.T1 = ""
-        parms.Labels.T2 = ""
-        parms.Labels.AddIV1IV2(0, 0, 0)
+        parms.Labels.GroupLabel = StringTable.ReadString(121486)
+        parms.Labels.TextLabel1 = ""
+        parms.Labels.TextLabel2 = ""
+        parms.Labels.LoadVariableInfo(0, 0, 0)
         Select Case plotType '
         Case 1 'Plot vs. previous value
             parms.NumRows = _results.Nobs
             parms.Labels.XVar = _results.Mdl.VLab(_results.YPos)
             parms.Labels.YVar = _results.Mdl.VLab(_results.YPos)
-            parms.Labels.X = StringTable.ReadString(981386)
-            parms.Labels.Y = StringTable.ReadString(566612) + parms.Labels.YVar
-            parms.Labels.T = StringTable.ReadString(1214831) + parms.Labels.Y & StringTable.ReadString(566694) & parms.Labels.X
+            parms.Labels.LabelX = StringTable.ReadString(981386)
+            parms.Labels.LabelY = StringTable.ReadString(566612) + parms.Labels.YVar
+            parms.Labels.LabelT = StringTable.ReadString(1214831) + parms.Labels.LabelY & StringTable.ReadString(566694) & parms.Labels.LabelX
             parms.OutMsg = StringTable.ReadString(1214882)
             '
         Case 2 'Plot vs Row order plot
             parms.NumRows = _results.Nobs
             parms.Labels.XVar = StringTable.ReadString(10584)   'Just needs a label
             parms.Labels.YVar = _results.Mdl.VLab(_results.YPos)
-            parms.Labels.X = StringTable.ReadString(10584)
-            parms.Labels.Y = StringTable.ReadString(566612) + parms.Labels.YVar
-            parms.Labels.T = parms.Labels.Y & StringTable.ReadString(566694) & parms.Labels.X
+            parms.Labels.LabelX = StringTable.ReadString(10584)
+            parms.Labels.LabelY = StringTable.ReadString(566612) + parms.Labels.YVar
+            parms.Labels.LabelT = parms.Labels.LabelY & StringTable.ReadString(566694) & parms.Labels.LabelX
             parms.OutMsg = StringTable.ReadString(981333)
             '
         Case 3 'Plot Vs. Leverage
             parms.NumRows = _results.Nobs
             parms.Labels.XVar = StringTable.ReadString(889205)   'Just needs a label
             parms.Labels.YVar = _results.Mdl.VLab(_results.YPos)
-            parms.Labels.X = parms.Labels.XVar
-            parms.Labels.Y = StringTable.ReadString(1163030) + parms.Labels.YVar
-            parms.Labels.T = parms.Labels.Y & StringTable.ReadString(566694) & parms.Labels.X
+            parms.Labels.LabelX = parms.Labels.XVar
+            parms.Labels.LabelY = StringTable.ReadString(1163030) + parms.Labels.YVar
+            parms.Labels.LabelT = parms.Labels.LabelY & StringTable.ReadString(566694) & parms.Labels.LabelX
             parms.OutMsg = StringTable.ReadString(1215007)
             '
         Case 4 'Predicted Values Plot
             parms.NumRows = _results.Nobs
             parms.Labels.YVar = _results.Mdl.VLab(_results.YPos)
             parms.Labels.XVar = StringTable.ReadString(1050181) & parms.Labels.YVar
-            parms.Labels.X = parms.Labels.XVar
-            parms.Labels.Y = StringTable.ReadString(566612) + parms.Labels.YVar
-            parms.Labels.T = parms.Labels.Y & StringTable.ReadString(566694) & parms.Labels.X
+            parms.Labels.LabelX = parms.Labels.XVar
+            parms.Labels.LabelY = StringTable.ReadString(566612) + parms.Labels.YVar
+            parms.Labels.LabelT = parms.Labels.LabelY & StringTable.ReadString(566694) & parms.Labels.LabelX
             parms.OutMsg = StringTable.ReadString(1269357)
-            parms.Labels.AddIV1IV2(_results.Mdl.Vars(_results.YPos).Var.VarNo, 0, 0)
+            parms.Labels.LoadVariableInfo(_results.Mdl.Vars(_results.YPos).Var.VarNo, 0, 0)
             '
         Case 5 'Plot vs. Individual IVs for multiple regression
             parms.NumRows = _results.Nobs
             parms.Labels.XVar = _results.Mdl.XLab(ivIndex)
             parms.Labels.YVar = _results.Mdl.VLab(_results.YPos)
-            parms.Labels.X = parms.Labels.XVar
-            parms.Labels.Y = StringTable.ReadString(566612) + parms.Labels.YVar
-            parms.Labels.T = parms.Labels.Y & StringTable.ReadString(566694) & parms.Labels.X
+            parms.Labels.LabelX = parms.Labels.XVar
+            parms.Labels.LabelY = StringTable.ReadString(566612) + parms.Labels.YVar
+            parms.Labels.LabelT = parms.Labels.LabelY & StringTable.ReadString(566694) & parms.Labels.LabelX
             parms.OutMsg = StringTable.ReadString(931663)
             ' Term indices in df are offset by Intercept. Labels are preloaded only when the term
             ' is built from a single variable.
-            If _results.Mdl.df(ivIndex + _results.Mdl.Intercept).NumVars = 1 Then parms.Labels.AddIV1IV2(_results.Mdl.Vars(_results.Mdl.df(ivIndex + _results.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0) 'preload labels
+            If _results.Mdl.df(ivIndex + _results.Mdl.Intercept).NumVars = 1 Then parms.Labels.LoadVariableInfo(_results.Mdl.Vars(_results.Mdl.df(ivIndex + _results.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0) 'preload labels
             '
         Case 6 'Plot Vs. IV x leverage
             parms.NumRows = _results.Nobs
             parms.Labels.XVar = _results.Mdl.XLab(ivIndex)
             parms.Labels.YVar = _results.Mdl.VLab(_results.YPos)
-            parms.Labels.X = parms.Labels.XVar
-            parms.Labels.Y = StringTable.ReadString(1163030) + parms.Labels.YVar
-            parms.Labels.T = parms.Labels.Y & StringTable.ReadString(566694) & parms.Labels.X
+            parms.Labels.LabelX = parms.Labels.XVar
+            parms.Labels.LabelY = StringTable.ReadString(1163030) + parms.Labels.YVar
+            parms.Labels.LabelT = parms.Labels.LabelY & StringTable.ReadString(566694) & parms.Labels.LabelX
             parms.OutMsg = StringTable.ReadString(981265)
-            If _results.Mdl.df(ivIndex + _results.Mdl.Intercept).NumVars = 1 Then parms.Labels.AddIV1IV2(_results.Mdl.Vars(_results.Mdl.df(ivIndex + _results.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0) 'preload labels
+            If _results.Mdl.df(ivIndex + _results.Mdl.Intercept).NumVars = 1 Then parms.Labels.LoadVariableInfo(_results.Mdl.Vars(_results.Mdl.df(ivIndex + _results.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0) 'preload labels
             '
         Case 7
             parms.NumRows = _results.Nobs
             parms.Labels.XVar = _results.Mdl.XLab(ivIndex)
             parms.Labels.YVar = _results.Mdl.VLab(_results.YPos)
-            parms.Labels.X = parms.Labels.XVar
-            parms.Labels.Y = StringTable.ReadString(1215058) & parms.Labels.YVar
-            parms.Labels.T = parms.Labels.Y & StringTable.ReadString(566694) & parms.Labels.X
+            parms.Labels.LabelX = parms.Labels.XVar
+            parms.Labels.LabelY = StringTable.ReadString(1215058) & parms.Labels.YVar
+            parms.Labels.LabelT = parms.Labels.LabelY & StringTable.ReadString(566694) & parms.Labels.LabelX
             parms.OutMsg = StringTable.ReadString(1215101)
-            If _results.Mdl.df(ivIndex + _results.Mdl.Intercept).NumVars = 1 Then parms.Labels.AddIV1IV2(_results.Mdl.Vars(_results.Mdl.df(ivIndex + _results.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0) 'preload labels
+            If _results.Mdl.df(ivIndex + _results.Mdl.Intercept).NumVars = 1 Then parms.Labels.LoadVariableInfo(_results.Mdl.Vars(_results.Mdl.df(ivIndex + _results.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0) 'preload labels
             '
         Case 8 'Plot Vs. Dependent Variable
             parms.NumRows = _results.Nobs
             parms.Labels.XVar = _results.Mdl.XLab(ivIndex)
             parms.Labels.YVar = _results.Mdl.VLab(_results.YPos)
-            parms.Labels.X = parms.Labels.XVar
-            parms.Labels.Y = parms.Labels.YVar
-            parms.Labels.T = parms.Labels.Y & StringTable.ReadString(566694) & parms.Labels.X
+            parms.Labels.LabelX = parms.Labels.XVar
+            parms.Labels.LabelY = parms.Labels.YVar
+            parms.Labels.LabelT = parms.Labels.LabelY & StringTable.ReadString(566694) & parms.Labels.LabelX
             parms.OutMsg = StringTable.ReadString(981132)
             ' Stays 0 when the term combines several variables, so no predictor label is preloaded
             ' for it.
             varNo = 0
             If _results.Mdl.df(ivIndex + _results.Mdl.Intercept).NumVars = 1 Then varNo = _results.Mdl.Vars(_results.Mdl.df(ivIndex + _results.Mdl.Intercept).VarId(1)).Var.VarNo
-            parms.Labels.AddIV1IV2(varNo, _results.Mdl.Vars(_results.YPos).Var.VarNo, 0)
+            parms.Labels.LoadVariableInfo(varNo, _results.Mdl.Vars(_results.YPos).Var.VarNo, 0)
             'preload labels
             '
         End Select

@@ -146,29 +146,29 @@ Namespace Reporting
                 StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, StringTable.ReadString(981107))
                 _splineParams.Formtype = ZENDEZO.Enums._FormType.ScatPlotFrm1
                 ListSamples.LoadDefaultSizes(_splineParams.VariableLabels, 0)
-                _splineParams.Overlay = 0 : _splineParams.NumGroups = 1 : ReDim _splineParams.GroupName(1) : _splineParams.GroupName(1) = StringTable.ReadString(121486) : _splineParams.Labels.G = StringTable.ReadString(121486)
+                _splineParams.Overlay = 0 : _splineParams.NumGroups = 1 : ReDim _splineParams.GroupName(1) : _splineParams.GroupName(1) = StringTable.ReadString(121486) : _splineParams.Labels.GroupLabel = StringTable.ReadString(121486)
                 _layoutInfo.XName = _regression.Collab(_regression.XPartition)
                 _layoutInfo.YName = _regression.Collab(_regression.YPartition)
-                _splineParams.Labels.T1 = "" : _splineParams.Labels.T2 = ""
+                _splineParams.Labels.TextLabel1 = "" : _splineParams.Labels.TextLabel2 = ""
                 _splineParams.Alpha = _regression.AlphaCL : _splineParams.NoInt = _regression.NoIntercept
                 _splineParams.Labels.XVar = _layoutInfo.XName : _splineParams.Labels.YVar = _layoutInfo.YName
                 ' Flags 41 to 48 switch the eight plots on or off. Each plot also has its own
                 ' settings object, passed as the fifth argument.
                 If _panelObjects(41).V(0) <> 0 Then 'plot 1 is the scatter plot
-                    _splineParams.NumRows = _regression.NRowsEst : _splineParams.EditInteractive = CInt(_panelObjects(72).V(0)) : _splineParams.Labels.X = _layoutInfo.XName : _splineParams.Labels.Y = _layoutInfo.YName
-                    _splineParams.Labels.T = _splineParams.Labels.Y + StringTable.ReadString(566694) + _splineParams.Labels.X
-                    _splineParams.Labels.MakeXYVarsString(_regression.XVariableIndex, _regression.YVariableIndex, 0)
+                    _splineParams.NumRows = _regression.NRowsEst : _splineParams.EditInteractive = CInt(_panelObjects(72).V(0)) : _splineParams.Labels.LabelX = _layoutInfo.XName : _splineParams.Labels.LabelY = _layoutInfo.YName
+                    _splineParams.Labels.LabelT = _splineParams.Labels.LabelY + StringTable.ReadString(566694) + _splineParams.Labels.LabelX
+                    _splineParams.Labels.LoadVariableInfo(_regression.XVariableIndex, _regression.YVariableIndex, 0)
                     With _panelObjects(71)
                         _splineParams.PlotSubType = .PlotSubType : _splineParams.ShowRadiusPct = .ShowRadiusPct : _splineParams.ShowAlpha = .ShowAlpha : _splineParams.ShowNoInt = .ShowNoInt
-                        _splineParams.OutMsg = StringTable.ReadString(569322) + _splineParams.Labels.T + StringTable.ReadString(233913)
+                        _splineParams.OutMsg = StringTable.ReadString(569322) + _splineParams.Labels.LabelT + StringTable.ReadString(233913)
                     End With
                     PlotRenderer3.ShowScatterPlotDialog(_splineParams, _plotPoints, _tableCols, _columnHeaders, _panelObjects(71).V(0), _panelForm)
                 End If
                 If _panelObjects(42).V(0) <> 0 Then 'plot 2 is the residual
                     _splineParams.EditInteractive = CInt(_panelObjects(76).V(0))
-                    _splineParams.NumRows = _regression.NRowsEst : _splineParams.Labels.X = _layoutInfo.XName : _splineParams.Labels.Y = StringTable.ReadString(566612) + _layoutInfo.YName
-                    _splineParams.Labels.T = _splineParams.Labels.Y + StringTable.ReadString(566694) + _splineParams.Labels.X
-                    _splineParams.Labels.MakeXYVarsString(_regression.XVariableIndex, 0, 0)
+                    _splineParams.NumRows = _regression.NRowsEst : _splineParams.Labels.LabelX = _layoutInfo.XName : _splineParams.Labels.LabelY = StringTable.ReadString(566612) + _layoutInfo.YName
+                    _splineParams.Labels.LabelT = _splineParams.Labels.LabelY + StringTable.ReadString(566694) + _splineParams.Labels.LabelX
+                    _splineParams.Labels.LoadVariableInfo(_regression.XVariableIndex, 0, 0)
                     ' The point arrays are 1-based, and element 0 is not used.
                     ReDim residualPoints(_splineParams.NumRows)
                     For residualRow = 1 To _splineParams.NumRows
@@ -177,15 +177,15 @@ Namespace Reporting
                     Next residualRow
                     With _panelObjects(75)
                         _splineParams.PlotSubType = .PlotSubType : _splineParams.ShowRadiusPct = .ShowRadiusPct : _splineParams.ShowAlpha = .ShowAlpha : _splineParams.ShowNoInt = .ShowNoInt
-                        _splineParams.OutMsg = StringTable.ReadString(569322) + _splineParams.Labels.T + StringTable.ReadString(233913)
+                        _splineParams.OutMsg = StringTable.ReadString(569322) + _splineParams.Labels.LabelT + StringTable.ReadString(233913)
                     End With
                     PlotRenderer3.ShowScatterPlotDialog(_splineParams, residualPoints, _labelIndex, _formatStrings, _panelObjects(75).V(0), _panelForm)
                 End If
                 If _panelObjects(43).V(0) <> 0 Then 'plot 3 is the Absolute Residual
                     _splineParams.EditInteractive = CInt(_panelObjects(65).V(0))
-                    _splineParams.NumRows = _regression.NRowsEst : _splineParams.Labels.X = _layoutInfo.XName : _splineParams.Labels.Y = StringTable.ReadString(1162999) + _layoutInfo.YName
-                    _splineParams.Labels.T = _splineParams.Labels.Y + StringTable.ReadString(566694) + _splineParams.Labels.X
-                    _splineParams.Labels.MakeXYVarsString(_regression.XVariableIndex, 0, 0)
+                    _splineParams.NumRows = _regression.NRowsEst : _splineParams.Labels.LabelX = _layoutInfo.XName : _splineParams.Labels.LabelY = StringTable.ReadString(1162999) + _layoutInfo.YName
+                    _splineParams.Labels.LabelT = _splineParams.Labels.LabelY + StringTable.ReadString(566694) + _splineParams.Labels.LabelX
+                    _splineParams.Labels.LoadVariableInfo(_regression.XVariableIndex, 0, 0)
                     ReDim absResidualPoints(_splineParams.NumRows)
                     For absResidualRow = 1 To _splineParams.NumRows
                         ' Plots the size of each residual. For example, -2.5 and 2.5 fall on the
@@ -194,29 +194,29 @@ Namespace Reporting
                     Next absResidualRow
                     With _panelObjects(64)
                         _splineParams.PlotSubType = .PlotSubType : _splineParams.ShowRadiusPct = .ShowRadiusPct : _splineParams.ShowAlpha = .ShowAlpha : _splineParams.ShowNoInt = .ShowNoInt
-                        _splineParams.OutMsg = StringTable.ReadString(569322) + _splineParams.Labels.T + StringTable.ReadString(233913)
+                        _splineParams.OutMsg = StringTable.ReadString(569322) + _splineParams.Labels.LabelT + StringTable.ReadString(233913)
                     End With
                     PlotRenderer3.ShowScatterPlotDialog(_splineParams, absResidualPoints, _labelIndex, _formatStrings, _panelObjects(64).V(0), _panelForm)
                 End If
                 If _panelObjects(44).V(0) <> 0 Then 'plot 4 is the Studentized Residual
                     _splineParams.EditInteractive = CInt(_panelObjects(111).V(0))
-                    _splineParams.NumRows = _regression.NRowsEst : _splineParams.Labels.X = _layoutInfo.XName : _splineParams.Labels.Y = StringTable.ReadString(1163030) + _layoutInfo.YName
-                    _splineParams.Labels.T = _splineParams.Labels.Y + StringTable.ReadString(566694) + _splineParams.Labels.X
-                    _splineParams.Labels.MakeXYVarsString(_regression.XVariableIndex, 0, 0)
+                    _splineParams.NumRows = _regression.NRowsEst : _splineParams.Labels.LabelX = _layoutInfo.XName : _splineParams.Labels.LabelY = StringTable.ReadString(1163030) + _layoutInfo.YName
+                    _splineParams.Labels.LabelT = _splineParams.Labels.LabelY + StringTable.ReadString(566694) + _splineParams.Labels.LabelX
+                    _splineParams.Labels.LoadVariableInfo(_regression.XVariableIndex, 0, 0)
                     ReDim studentPoints(_splineParams.NumRows)
                     For studentRow = 1 To _splineParams.NumRows
                         studentPoints(studentRow) = _plotPoints(studentRow).Clone : studentPoints(studentRow).Y = _plotPoints(studentRow).RStudent
                     Next studentRow
                     With _panelObjects(68)
                         _splineParams.PlotSubType = .PlotSubType : _splineParams.ShowRadiusPct = .ShowRadiusPct : _splineParams.ShowAlpha = .ShowAlpha : _splineParams.ShowNoInt = .ShowNoInt
-                        _splineParams.OutMsg = StringTable.ReadString(569322) + _splineParams.Labels.T + StringTable.ReadString(233913)
+                        _splineParams.OutMsg = StringTable.ReadString(569322) + _splineParams.Labels.LabelT + StringTable.ReadString(233913)
                     End With
                     PlotRenderer3.ShowScatterPlotDialog(_splineParams, studentPoints, _labelIndex, _formatStrings, _panelObjects(68).V(0), _panelForm)
                 End If
                 If _panelObjects(45).V(0) <> 0 Then 'plot 5 is the Residual Row Plot
                     _splineParams.EditInteractive = CInt(_panelObjects(115).V(0))
-                    _splineParams.NumRows = _regression.NRowsEst : _splineParams.Labels.X = StringTable.ReadString(10584) : _splineParams.Labels.Y = StringTable.ReadString(566612) + _layoutInfo.YName : _splineParams.Labels.T = StringTable.ReadString(1163055) + _splineParams.Labels.Y + StringTable.ReadString(566694) + _splineParams.Labels.X
-                    _splineParams.Labels.MakeXYVarsString(0, 0, 0)
+                    _splineParams.NumRows = _regression.NRowsEst : _splineParams.Labels.LabelX = StringTable.ReadString(10584) : _splineParams.Labels.LabelY = StringTable.ReadString(566612) + _layoutInfo.YName : _splineParams.Labels.LabelT = StringTable.ReadString(1163055) + _splineParams.Labels.LabelY + StringTable.ReadString(566694) + _splineParams.Labels.LabelX
+                    _splineParams.Labels.LoadVariableInfo(0, 0, 0)
                     ReDim rowPoints(_splineParams.NumRows)
                     For rowNumber = 1 To _splineParams.NumRows
                         rowPoints(rowNumber) = _plotPoints(rowNumber).Clone : rowPoints(rowNumber).Y = _plotPoints(rowNumber).Resid
@@ -225,7 +225,7 @@ Namespace Reporting
                     Next rowNumber
                     With _panelObjects(114)
                         _splineParams.PlotSubType = .PlotSubType : _splineParams.ShowRadiusPct = .ShowRadiusPct : _splineParams.ShowAlpha = .ShowAlpha : _splineParams.ShowNoInt = .ShowNoInt
-                        _splineParams.OutMsg = StringTable.ReadString(569322) + _splineParams.Labels.T + StringTable.ReadString(233913)
+                        _splineParams.OutMsg = StringTable.ReadString(569322) + _splineParams.Labels.LabelT + StringTable.ReadString(233913)
                     End With
                     PlotRenderer3.ShowScatterPlotDialog(_splineParams, rowPoints, _groupCount, _footnotes, _panelObjects(114).V(0), _panelForm)
                 End If
@@ -234,8 +234,8 @@ Namespace Reporting
                     ' Each point pairs a residual with the one in the next row, which gives one
                     ' point fewer. For example, 10 rows give 9 points, and a single row gives
                     ' none.
-                    _splineParams.NumRows = _regression.NRowsEst - 1 : _splineParams.Labels.X = StringTable.ReadString(981386) : _splineParams.Labels.Y = StringTable.ReadString(566612) + _layoutInfo.YName : _splineParams.Labels.T = StringTable.ReadString(1163086) + _splineParams.Labels.Y + StringTable.ReadString(566694) + _splineParams.Labels.X
-                    _splineParams.Labels.MakeXYVarsString(0, 0, 0)
+                    _splineParams.NumRows = _regression.NRowsEst - 1 : _splineParams.Labels.LabelX = StringTable.ReadString(981386) : _splineParams.Labels.LabelY = StringTable.ReadString(566612) + _layoutInfo.YName : _splineParams.Labels.LabelT = StringTable.ReadString(1163086) + _splineParams.Labels.LabelY + StringTable.ReadString(566694) + _splineParams.Labels.LabelX
+                    _splineParams.Labels.LoadVariableInfo(0, 0, 0)
                     ReDim laggedPoints(_splineParams.NumRows)
                     For lagRow = 1 To _splineParams.NumRows
                         nextRow = lagRow + 1
@@ -245,7 +245,7 @@ Namespace Reporting
                     Next lagRow
                     With _panelObjects(118)
                         _splineParams.PlotSubType = .PlotSubType : _splineParams.ShowRadiusPct = .ShowRadiusPct : _splineParams.ShowAlpha = .ShowAlpha : _splineParams.ShowNoInt = .ShowNoInt
-                        _splineParams.OutMsg = StringTable.ReadString(569322) + _splineParams.Labels.T + StringTable.ReadString(233913)
+                        _splineParams.OutMsg = StringTable.ReadString(569322) + _splineParams.Labels.LabelT + StringTable.ReadString(233913)
                     End With
                     PlotRenderer3.ShowScatterPlotDialog(_splineParams, laggedPoints, _fourthPictureCount, _captions, _panelObjects(118).V(0), _panelForm)
                 End If

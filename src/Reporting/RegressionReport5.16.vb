@@ -31,95 +31,95 @@ Namespace Reporting
             Parms.NumGroups = 1
             ReDim Parms.GroupName(1)
             Parms.GroupName(1) = StringTable.ReadString(121486)
-            Parms.Labels.G = StringTable.ReadString(121486)
-            Parms.Labels.T1 = ""
-            Parms.Labels.T2 = ""
+            Parms.Labels.GroupLabel = StringTable.ReadString(121486)
+            Parms.Labels.TextLabel1 = ""
+            Parms.Labels.TextLabel2 = ""
             ' Variable numbers stay zero unless a case below sets them, so a plot built from a
             ' multi-variable term is left unlinked.
-            Parms.Labels.SetVarNos(0, 0, 0)
+            Parms.Labels.LoadVariableInfo(0, 0, 0)
 
             Select Case PlotKind
                 Case 1
                     Parms.NumRows = _model.Nobs
                     Parms.Labels.XVar = _model.Mdl.VLab(_model.YPos)
                     Parms.Labels.YVar = _model.Mdl.VLab(_model.YPos)
-                    Parms.Labels.X = StringTable.ReadString(981386)
-                    Parms.Labels.Y = StringTable.ReadString(566612) & Parms.Labels.YVar
-                    Parms.Labels.T = StringTable.ReadString(1214831) & Parms.Labels.Y & StringTable.ReadString(566694) & Parms.Labels.X
+                    Parms.Labels.LabelX = StringTable.ReadString(981386)
+                    Parms.Labels.LabelY = StringTable.ReadString(566612) & Parms.Labels.YVar
+                    Parms.Labels.LabelT = StringTable.ReadString(1214831) & Parms.Labels.LabelY & StringTable.ReadString(566694) & Parms.Labels.LabelX
                     Parms.OutMsg = StringTable.ReadString(1214882)
                 Case 2
                     Parms.NumRows = _model.Nobs
                     Parms.Labels.XVar = StringTable.ReadString(10584)
                     Parms.Labels.YVar = _model.Mdl.VLab(_model.YPos)
-                    Parms.Labels.X = StringTable.ReadString(10584)
-                    Parms.Labels.Y = StringTable.ReadString(566612) & Parms.Labels.YVar
-                    Parms.Labels.T = Parms.Labels.Y & StringTable.ReadString(566694) & Parms.Labels.X
+                    Parms.Labels.LabelX = StringTable.ReadString(10584)
+                    Parms.Labels.LabelY = StringTable.ReadString(566612) & Parms.Labels.YVar
+                    Parms.Labels.LabelT = Parms.Labels.LabelY & StringTable.ReadString(566694) & Parms.Labels.LabelX
                     Parms.OutMsg = StringTable.ReadString(981333)
                 Case 3
                     Parms.NumRows = _model.Nobs
                     Parms.Labels.XVar = StringTable.ReadString(889205)
                     Parms.Labels.YVar = _model.Mdl.VLab(_model.YPos)
-                    Parms.Labels.X = Parms.Labels.XVar
-                    Parms.Labels.Y = StringTable.ReadString(1163030) & Parms.Labels.YVar
-                    Parms.Labels.T = Parms.Labels.Y & StringTable.ReadString(566694) & Parms.Labels.X
+                    Parms.Labels.LabelX = Parms.Labels.XVar
+                    Parms.Labels.LabelY = StringTable.ReadString(1163030) & Parms.Labels.YVar
+                    Parms.Labels.LabelT = Parms.Labels.LabelY & StringTable.ReadString(566694) & Parms.Labels.LabelX
                     Parms.OutMsg = StringTable.ReadString(1215007)
                 Case 4
                     Parms.NumRows = _model.Nobs
                     Parms.Labels.YVar = _model.Mdl.VLab(_model.YPos)
                     Parms.Labels.XVar = StringTable.ReadString(931597) & Parms.Labels.YVar & StringTable.ReadString(37224)
-                    Parms.Labels.X = Parms.Labels.XVar
-                    Parms.Labels.Y = StringTable.ReadString(566612) & Parms.Labels.YVar
-                    Parms.Labels.T = Parms.Labels.Y & StringTable.ReadString(566694) & Parms.Labels.X
+                    Parms.Labels.LabelX = Parms.Labels.XVar
+                    Parms.Labels.LabelY = StringTable.ReadString(566612) & Parms.Labels.YVar
+                    Parms.Labels.LabelT = Parms.Labels.LabelY & StringTable.ReadString(566694) & Parms.Labels.LabelX
                     Parms.OutMsg = StringTable.ReadString(931610)
-                    Parms.Labels.SetVarNos(_model.Mdl.Vars(_model.YPos).Var.VarNo, 0, 0)
+                    Parms.Labels.LoadVariableInfo(_model.Mdl.Vars(_model.YPos).Var.VarNo, 0, 0)
                 Case 5
                     Parms.NumRows = _model.Nobs
                     Parms.Labels.XVar = _model.Mdl.XLab(XIndex)
                     Parms.Labels.YVar = _model.Mdl.VLab(_model.YPos)
-                    Parms.Labels.X = Parms.Labels.XVar
-                    Parms.Labels.Y = StringTable.ReadString(566612) & Parms.Labels.YVar
-                    Parms.Labels.T = Parms.Labels.Y & StringTable.ReadString(566694) & Parms.Labels.X
+                    Parms.Labels.LabelX = Parms.Labels.XVar
+                    Parms.Labels.LabelY = StringTable.ReadString(566612) & Parms.Labels.YVar
+                    Parms.Labels.LabelT = Parms.Labels.LabelY & StringTable.ReadString(566694) & Parms.Labels.LabelX
                     Parms.OutMsg = StringTable.ReadString(931663)
                     ' Terms in df are offset by Intercept. Only a term made of exactly one
                     ' variable gets a variable number.
                     If _model.Mdl.df(XIndex + _model.Mdl.Intercept).NumVars = 1 Then
-                        Parms.Labels.SetVarNos(_model.Mdl.Vars(_model.Mdl.df(XIndex + _model.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
+                        Parms.Labels.LoadVariableInfo(_model.Mdl.Vars(_model.Mdl.df(XIndex + _model.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
                     End If
                 Case 6
                     Parms.NumRows = _model.Nobs
                     Parms.Labels.XVar = _model.Mdl.XLab(XIndex)
                     Parms.Labels.YVar = _model.Mdl.VLab(_model.YPos)
-                    Parms.Labels.X = Parms.Labels.XVar
-                    Parms.Labels.Y = StringTable.ReadString(1163030) & Parms.Labels.YVar
-                    Parms.Labels.T = Parms.Labels.Y & StringTable.ReadString(566694) & Parms.Labels.X
+                    Parms.Labels.LabelX = Parms.Labels.XVar
+                    Parms.Labels.LabelY = StringTable.ReadString(1163030) & Parms.Labels.YVar
+                    Parms.Labels.LabelT = Parms.Labels.LabelY & StringTable.ReadString(566694) & Parms.Labels.LabelX
                     Parms.OutMsg = StringTable.ReadString(981265)
                     If _model.Mdl.df(XIndex + _model.Mdl.Intercept).NumVars = 1 Then
-                        Parms.Labels.SetVarNos(_model.Mdl.Vars(_model.Mdl.df(XIndex + _model.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
+                        Parms.Labels.LoadVariableInfo(_model.Mdl.Vars(_model.Mdl.df(XIndex + _model.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
                     End If
                 Case 7
                     Parms.NumRows = _model.Nobs
                     Parms.Labels.XVar = _model.Mdl.XLab(XIndex)
                     Parms.Labels.YVar = _model.Mdl.VLab(_model.YPos)
-                    Parms.Labels.X = Parms.Labels.XVar
-                    Parms.Labels.Y = StringTable.ReadString(1215058) & Parms.Labels.YVar
-                    Parms.Labels.T = Parms.Labels.Y & StringTable.ReadString(566694) & Parms.Labels.X
+                    Parms.Labels.LabelX = Parms.Labels.XVar
+                    Parms.Labels.LabelY = StringTable.ReadString(1215058) & Parms.Labels.YVar
+                    Parms.Labels.LabelT = Parms.Labels.LabelY & StringTable.ReadString(566694) & Parms.Labels.LabelX
                     Parms.OutMsg = StringTable.ReadString(1215101)
                     If _model.Mdl.df(XIndex + _model.Mdl.Intercept).NumVars = 1 Then
-                        Parms.Labels.SetVarNos(_model.Mdl.Vars(_model.Mdl.df(XIndex + _model.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
+                        Parms.Labels.LoadVariableInfo(_model.Mdl.Vars(_model.Mdl.df(XIndex + _model.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
                     End If
                 Case 8
                     Parms.NumRows = _model.Nobs
                     Parms.Labels.XVar = _model.Mdl.XLab(XIndex)
                     Parms.Labels.YVar = _model.Mdl.VLab(_model.YPos)
-                    Parms.Labels.X = Parms.Labels.XVar
-                    Parms.Labels.Y = Parms.Labels.YVar
-                    Parms.Labels.T = Parms.Labels.Y & StringTable.ReadString(566694) & Parms.Labels.X
+                    Parms.Labels.LabelX = Parms.Labels.XVar
+                    Parms.Labels.LabelY = Parms.Labels.YVar
+                    Parms.Labels.LabelT = Parms.Labels.LabelY & StringTable.ReadString(566694) & Parms.Labels.LabelX
                     Parms.OutMsg = StringTable.ReadString(981132)
                     XVarNo = 0
                     If _model.Mdl.df(XIndex + _model.Mdl.Intercept).NumVars = 1 Then
                         XVarNo = _model.Mdl.Vars(_model.Mdl.df(XIndex + _model.Mdl.Intercept).VarId(1)).Var.VarNo
                     End If
-                    Parms.Labels.SetVarNos(XVarNo, _model.Mdl.Vars(_model.YPos).Var.VarNo, 0)
+                    Parms.Labels.LoadVariableInfo(XVarNo, _model.Mdl.Vars(_model.YPos).Var.VarNo, 0)
             End Select
 
             Count = 0

@@ -23,89 +23,89 @@ Partial Friend NotInheritable Class RegressionReport6
         SpInParms.NumGroups = 1
         ReDim SpInParms.GroupName(1)
         SpInParms.GroupName(1) = StringTable.ReadString(121486) '"All Observations"
-        SpInParms.Labels.G = StringTable.ReadString(121486) '"All Observations"
-        SpInParms.Labels.T1 = ""
-        SpInParms.Labels.T2 = ""
+        SpInParms.Labels.GroupLabel = StringTable.ReadString(121486) '"All Observations"
+        SpInParms.Labels.TextLabel1 = ""
+        SpInParms.Labels.TextLabel2 = ""
         ' Reset here so each case protects only its own row and column; types 1 to 3 keep these
         ' zero defaults.
-        SpInParms.Labels.ProtectRowCol(0, 0, 0)
+        SpInParms.Labels.LoadVariableInfo(0, 0, 0)
 
         Select Case ScatType
             Case 1
                 SpInParms.NumRows = _model.Nobs
                 SpInParms.Labels.XVar = _model.Mdl.VLab(_model.YPos)
                 SpInParms.Labels.YVar = _model.Mdl.VLab(_model.YPos)
-                SpInParms.Labels.X = StringTable.ReadString(981386) '"Deleted Residuals from Y Hat"
-                SpInParms.Labels.Y = StringTable.ReadString(566612) & SpInParms.Labels.YVar '"Y = "
-                SpInParms.Labels.T = StringTable.ReadString(1214831) & SpInParms.Labels.Y & StringTable.ReadString(566694) & SpInParms.Labels.X '" Plot of "" vs ""
+                SpInParms.Labels.LabelX = StringTable.ReadString(981386) '"Deleted Residuals from Y Hat"
+                SpInParms.Labels.LabelY = StringTable.ReadString(566612) & SpInParms.Labels.YVar '"Y = "
+                SpInParms.Labels.LabelT = StringTable.ReadString(1214831) & SpInParms.Labels.LabelY & StringTable.ReadString(566694) & SpInParms.Labels.LabelX '" Plot of "" vs ""
                 SpInParms.OutMsg = StringTable.ReadString(1214882) '"Plot of Deleted Residuals from Y Hat"
             Case 2
                 SpInParms.NumRows = _model.Nobs
                 SpInParms.Labels.XVar = StringTable.ReadString(10584) '"Obs"
                 SpInParms.Labels.YVar = _model.Mdl.VLab(_model.YPos)
-                SpInParms.Labels.X = StringTable.ReadString(10584) '"Obs"
-                SpInParms.Labels.Y = StringTable.ReadString(566612) & SpInParms.Labels.YVar '"Y = "
-                SpInParms.Labels.T = SpInParms.Labels.Y & StringTable.ReadString(566694) & SpInParms.Labels.X '" vs "
+                SpInParms.Labels.LabelX = StringTable.ReadString(10584) '"Obs"
+                SpInParms.Labels.LabelY = StringTable.ReadString(566612) & SpInParms.Labels.YVar '"Y = "
+                SpInParms.Labels.LabelT = SpInParms.Labels.LabelY & StringTable.ReadString(566694) & SpInParms.Labels.LabelX '" vs "
                 SpInParms.OutMsg = StringTable.ReadString(981333) '"Plot of Residuals by Obs"
             Case 3
                 SpInParms.NumRows = _model.Nobs
                 SpInParms.Labels.XVar = StringTable.ReadString(889205) '"Residual"
                 SpInParms.Labels.YVar = _model.Mdl.VLab(_model.YPos)
-                SpInParms.Labels.X = SpInParms.Labels.XVar
-                SpInParms.Labels.Y = StringTable.ReadString(1163030) & SpInParms.Labels.YVar '"Actual "
-                SpInParms.Labels.T = SpInParms.Labels.Y & StringTable.ReadString(566694) & SpInParms.Labels.X '" vs "
+                SpInParms.Labels.LabelX = SpInParms.Labels.XVar
+                SpInParms.Labels.LabelY = StringTable.ReadString(1163030) & SpInParms.Labels.YVar '"Actual "
+                SpInParms.Labels.LabelT = SpInParms.Labels.LabelY & StringTable.ReadString(566694) & SpInParms.Labels.LabelX '" vs "
                 SpInParms.OutMsg = StringTable.ReadString(1215007) '"Y vs Residual Plot"
             Case 4
                 SpInParms.NumRows = _model.Nobs
                 SpInParms.Labels.YVar = _model.Mdl.VLab(_model.YPos)
                 SpInParms.Labels.XVar = StringTable.ReadString(1050181) & SpInParms.Labels.YVar
-                SpInParms.Labels.X = SpInParms.Labels.XVar
-                SpInParms.Labels.Y = StringTable.ReadString(566612) & SpInParms.Labels.YVar '"Y = "
-                SpInParms.Labels.T = SpInParms.Labels.Y & StringTable.ReadString(566694) & SpInParms.Labels.X '" vs "
+                SpInParms.Labels.LabelX = SpInParms.Labels.XVar
+                SpInParms.Labels.LabelY = StringTable.ReadString(566612) & SpInParms.Labels.YVar '"Y = "
+                SpInParms.Labels.LabelT = SpInParms.Labels.LabelY & StringTable.ReadString(566694) & SpInParms.Labels.LabelX '" vs "
                 SpInParms.OutMsg = StringTable.ReadString(1269357) '"Y and Regression Lines(s)"
-                SpInParms.Labels.ProtectRowCol(_model.Mdl.Vars(_model.YPos).Var.VarNo, 0, 0)
+                SpInParms.Labels.LoadVariableInfo(_model.Mdl.Vars(_model.YPos).Var.VarNo, 0, 0)
             Case 5
                 SpInParms.NumRows = _model.Nobs
                 SpInParms.Labels.XVar = _model.Mdl.XLab(i)
                 SpInParms.Labels.YVar = _model.Mdl.VLab(_model.YPos)
-                SpInParms.Labels.X = SpInParms.Labels.XVar
-                SpInParms.Labels.Y = StringTable.ReadString(566612) & SpInParms.Labels.YVar '"Y = "
-                SpInParms.Labels.T = SpInParms.Labels.Y & StringTable.ReadString(566694) & SpInParms.Labels.X '" vs "
+                SpInParms.Labels.LabelX = SpInParms.Labels.XVar
+                SpInParms.Labels.LabelY = StringTable.ReadString(566612) & SpInParms.Labels.YVar '"Y = "
+                SpInParms.Labels.LabelT = SpInParms.Labels.LabelY & StringTable.ReadString(566694) & SpInParms.Labels.LabelX '" vs "
                 SpInParms.OutMsg = StringTable.ReadString(931663) '"Residual Plot"
                 ' Term i sits at i + Intercept in df. A variable column is protected only when
                 ' that term is made of exactly one variable.
                 If _model.Mdl.df(i + _model.Mdl.Intercept).NumVars = 1 Then
-                    SpInParms.Labels.ProtectRowCol(_model.Mdl.Vars(_model.Mdl.df(i + _model.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
+                    SpInParms.Labels.LoadVariableInfo(_model.Mdl.Vars(_model.Mdl.df(i + _model.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
                 End If
             Case 6
                 SpInParms.NumRows = _model.Nobs
                 SpInParms.Labels.XVar = _model.Mdl.XLab(i)
                 SpInParms.Labels.YVar = _model.Mdl.VLab(_model.YPos)
-                SpInParms.Labels.X = SpInParms.Labels.XVar
-                SpInParms.Labels.Y = StringTable.ReadString(1163030) & SpInParms.Labels.YVar '"Actual "
-                SpInParms.Labels.T = SpInParms.Labels.Y & StringTable.ReadString(566694) & SpInParms.Labels.X '" vs "
+                SpInParms.Labels.LabelX = SpInParms.Labels.XVar
+                SpInParms.Labels.LabelY = StringTable.ReadString(1163030) & SpInParms.Labels.YVar '"Actual "
+                SpInParms.Labels.LabelT = SpInParms.Labels.LabelY & StringTable.ReadString(566694) & SpInParms.Labels.LabelX '" vs "
                 SpInParms.OutMsg = StringTable.ReadString(981265) '"Actual vs X Plot"
                 If _model.Mdl.df(i + _model.Mdl.Intercept).NumVars = 1 Then
-                    SpInParms.Labels.ProtectRowCol(_model.Mdl.Vars(_model.Mdl.df(i + _model.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
+                    SpInParms.Labels.LoadVariableInfo(_model.Mdl.Vars(_model.Mdl.df(i + _model.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
                 End If
             Case 7
                 SpInParms.NumRows = _model.Nobs
                 SpInParms.Labels.XVar = _model.Mdl.XLab(i)
                 SpInParms.Labels.YVar = _model.Mdl.VLab(_model.YPos)
-                SpInParms.Labels.X = SpInParms.Labels.XVar
-                SpInParms.Labels.Y = StringTable.ReadString(1215058) & SpInParms.Labels.YVar '"Fitted "
-                SpInParms.Labels.T = SpInParms.Labels.Y & StringTable.ReadString(566694) & SpInParms.Labels.X '" vs "
+                SpInParms.Labels.LabelX = SpInParms.Labels.XVar
+                SpInParms.Labels.LabelY = StringTable.ReadString(1215058) & SpInParms.Labels.YVar '"Fitted "
+                SpInParms.Labels.LabelT = SpInParms.Labels.LabelY & StringTable.ReadString(566694) & SpInParms.Labels.LabelX '" vs "
                 SpInParms.OutMsg = StringTable.ReadString(1215101) '"Fitted Regression Line and Data"
                 If _model.Mdl.df(i + _model.Mdl.Intercept).NumVars = 1 Then
-                    SpInParms.Labels.ProtectRowCol(_model.Mdl.Vars(_model.Mdl.df(i + _model.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
+                    SpInParms.Labels.LoadVariableInfo(_model.Mdl.Vars(_model.Mdl.df(i + _model.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
                 End If
             Case 8
                 SpInParms.NumRows = _model.Nobs
                 SpInParms.Labels.XVar = _model.Mdl.XLab(i)
                 SpInParms.Labels.YVar = _model.Mdl.VLab(_model.YPos)
-                SpInParms.Labels.X = SpInParms.Labels.XVar
-                SpInParms.Labels.Y = SpInParms.Labels.YVar
-                SpInParms.Labels.T = SpInParms.Labels.Y & StringTable.ReadString(566694) & SpInParms.Labels.X '" vs "
+                SpInParms.Labels.LabelX = SpInParms.Labels.XVar
+                SpInParms.Labels.LabelY = SpInParms.Labels.YVar
+                SpInParms.Labels.LabelT = SpInParms.Labels.LabelY & StringTable.ReadString(566694) & SpInParms.Labels.LabelX '" vs "
                 SpInParms.OutMsg = StringTable.ReadString(981132) '"Regression Plot"
                 ' Zero protects no predictor column when the term spans several variables, while
                 ' the response column is still protected.
@@ -113,7 +113,7 @@ Partial Friend NotInheritable Class RegressionReport6
                 If _model.Mdl.df(i + _model.Mdl.Intercept).NumVars = 1 Then
                     K = _model.Mdl.Vars(_model.Mdl.df(i + _model.Mdl.Intercept).VarId(1)).Var.VarNo
                 End If
-                SpInParms.Labels.ProtectRowCol(K, _model.Mdl.Vars(_model.YPos).Var.VarNo, 0)
+                SpInParms.Labels.LoadVariableInfo(K, _model.Mdl.Vars(_model.YPos).Var.VarNo, 0)
         End Select
 
         NumScat = 0

@@ -178,11 +178,11 @@ Namespace Reporting
                 _spParams.NumGroups = 1
                 ReDim _spParams.GroupName(1)
                 _spParams.GroupName(1) = StringTable.ReadString(121486)
-                _spParams.Labels.G = StringTable.ReadString(121486)
+                _spParams.Labels.GroupLabel = StringTable.ReadString(121486)
                 _columnSettings.XVarName = _linReg.Collab(_linReg.XPartition)
                 _columnSettings.YVarName = _linReg.Collab(_linReg.YPartition)
-                _spParams.Labels.T1 = ""
-                _spParams.Labels.T2 = ""
+                _spParams.Labels.TextLabel1 = ""
+                _spParams.Labels.TextLabel2 = ""
                 _spParams.Alpha = _linReg.Alpha
                 _spParams.NoInt = _linReg.NoIntercept
                 _spParams.Labels.XVar = _columnSettings.XVarName
@@ -192,12 +192,12 @@ Namespace Reporting
                 If _panelObjects(41).V(0) <> 0 Then
                     _spParams.NumRows = _linReg.NRowsEst
                     _spParams.EditInteractive = _panelObjects(72).V(0)
-                    _spParams.Labels.X = _columnSettings.XVarName
-                    _spParams.Labels.Y = _columnSettings.YVarName
+                    _spParams.Labels.LabelX = _columnSettings.XVarName
+                    _spParams.Labels.LabelY = _columnSettings.YVarName
                     ' Title is the Y label, a separator string, then the X label. The same pattern
                     ' is used for every scatter chart.
-                    _spParams.Labels.T = _spParams.Labels.Y & StringTable.ReadString(566694) & _spParams.Labels.X
-                    _spParams.Labels.SetVariableNumbers(_linReg.XVariableIndex, _linReg.YVariableIndex, 0)
+                    _spParams.Labels.LabelT = _spParams.Labels.LabelY & StringTable.ReadString(566694) & _spParams.Labels.LabelX
+                    _spParams.Labels.LoadVariableInfo(_linReg.XVariableIndex, _linReg.YVariableIndex, 0)
                     With _panelObjects(71)
                         _spParams.PlotSubType = .PlotSubType
                         _spParams.ShowRadiusPct = .ShowRadiusPct
@@ -210,10 +210,10 @@ Namespace Reporting
                 If _panelObjects(42).V(0) <> 0 Then
                     _spParams.EditInteractive = _panelObjects(76).V(0)
                     _spParams.NumRows = _linReg.NRowsEst
-                    _spParams.Labels.X = _columnSettings.XVarName
-                    _spParams.Labels.Y = StringTable.ReadString(566612) & _columnSettings.YVarName
-                    _spParams.Labels.T = _spParams.Labels.Y & StringTable.ReadString(566694) & _spParams.Labels.X
-                    _spParams.Labels.SetVariableNumbers(_linReg.XVariableIndex, 0, 0)
+                    _spParams.Labels.LabelX = _columnSettings.XVarName
+                    _spParams.Labels.LabelY = StringTable.ReadString(566612) & _columnSettings.YVarName
+                    _spParams.Labels.LabelT = _spParams.Labels.LabelY & StringTable.ReadString(566694) & _spParams.Labels.LabelX
+                    _spParams.Labels.LoadVariableInfo(_linReg.XVariableIndex, 0, 0)
                     ' Point arrays are indexed from 1, and index 0 is left unused. Each point is a
                     ' copy of the fitted point with only Y, or Y and X, replaced.
                     ReDim residPoints(_spParams.NumRows)
@@ -235,10 +235,10 @@ Namespace Reporting
                 If _panelObjects(43).V(0) <> 0 Then
                     _spParams.EditInteractive = _panelObjects(65).V(0)
                     _spParams.NumRows = _linReg.NRowsEst
-                    _spParams.Labels.X = _columnSettings.XVarName
-                    _spParams.Labels.Y = StringTable.ReadString(981165) & _columnSettings.YVarName & StringTable.ReadString(981188)
-                    _spParams.Labels.T = _spParams.Labels.Y & StringTable.ReadString(566694) & _spParams.Labels.X
-                    _spParams.Labels.SetVariableNumbers(_linReg.XVariableIndex, 0, 0)
+                    _spParams.Labels.LabelX = _columnSettings.XVarName
+                    _spParams.Labels.LabelY = StringTable.ReadString(981165) & _columnSettings.YVarName & StringTable.ReadString(981188)
+                    _spParams.Labels.LabelT = _spParams.Labels.LabelY & StringTable.ReadString(566694) & _spParams.Labels.LabelX
+                    _spParams.Labels.LoadVariableInfo(_linReg.XVariableIndex, 0, 0)
                     ReDim absPoints(_spParams.NumRows)
                     For absRow = 1 To _spParams.NumRows
                         absPoints(absRow) = _plotPoints(absRow).Clone()
@@ -256,10 +256,10 @@ Namespace Reporting
                 If _panelObjects(44).V(0) <> 0 Then
                     _spParams.EditInteractive = _panelObjects(111).V(0)
                     _spParams.NumRows = _linReg.NRowsEst
-                    _spParams.Labels.X = _columnSettings.XVarName
-                    _spParams.Labels.Y = StringTable.ReadString(981246) & _columnSettings.YVarName & StringTable.ReadString(37224)
-                    _spParams.Labels.T = _spParams.Labels.Y & StringTable.ReadString(566694) & _spParams.Labels.X
-                    _spParams.Labels.SetVariableNumbers(_linReg.XVariableIndex, 0, 0)
+                    _spParams.Labels.LabelX = _columnSettings.XVarName
+                    _spParams.Labels.LabelY = StringTable.ReadString(981246) & _columnSettings.YVarName & StringTable.ReadString(37224)
+                    _spParams.Labels.LabelT = _spParams.Labels.LabelY & StringTable.ReadString(566694) & _spParams.Labels.LabelX
+                    _spParams.Labels.LoadVariableInfo(_linReg.XVariableIndex, 0, 0)
                     ReDim studentPoints(_spParams.NumRows)
                     For studentRow = 1 To _spParams.NumRows
                         studentPoints(studentRow) = _plotPoints(studentRow).Clone()
@@ -277,10 +277,10 @@ Namespace Reporting
                 If _panelObjects(45).V(0) <> 0 Then
                     _spParams.EditInteractive = _panelObjects(115).V(0)
                     _spParams.NumRows = _linReg.NRowsEst
-                    _spParams.Labels.X = StringTable.ReadString(10584)
-                    _spParams.Labels.Y = StringTable.ReadString(981312) & _columnSettings.YVarName & StringTable.ReadString(37224)
-                    _spParams.Labels.T = _spParams.Labels.Y & StringTable.ReadString(566694) & _spParams.Labels.X
-                    _spParams.Labels.SetVariableNumbers(0, 0, 0)
+                    _spParams.Labels.LabelX = StringTable.ReadString(10584)
+                    _spParams.Labels.LabelY = StringTable.ReadString(981312) & _columnSettings.YVarName & StringTable.ReadString(37224)
+                    _spParams.Labels.LabelT = _spParams.Labels.LabelY & StringTable.ReadString(566694) & _spParams.Labels.LabelX
+                    _spParams.Labels.LoadVariableInfo(0, 0, 0)
                     ReDim seqPoints(_spParams.NumRows)
                     For seqRow = 1 To _spParams.NumRows
                         seqPoints(seqRow) = _plotPoints(seqRow).Clone()
@@ -304,10 +304,10 @@ Namespace Reporting
                     ' residual i on X against residual i+1 on Y. For example, 5 rows give 4
                     ' points, (e1,e2) through (e4,e5).
                     _spParams.NumRows = _linReg.NRowsEst - 1
-                    _spParams.Labels.X = StringTable.ReadString(981386)
-                    _spParams.Labels.Y = StringTable.ReadString(981312) & _columnSettings.YVarName & StringTable.ReadString(37224)
-                    _spParams.Labels.T = _spParams.Labels.Y & StringTable.ReadString(566694) & _spParams.Labels.X
-                    _spParams.Labels.SetVariableNumbers(0, 0, 0)
+                    _spParams.Labels.LabelX = StringTable.ReadString(981386)
+                    _spParams.Labels.LabelY = StringTable.ReadString(981312) & _columnSettings.YVarName & StringTable.ReadString(37224)
+                    _spParams.Labels.LabelT = _spParams.Labels.LabelY & StringTable.ReadString(566694) & _spParams.Labels.LabelX
+                    _spParams.Labels.LoadVariableInfo(0, 0, 0)
                     ReDim lagPoints(_spParams.NumRows)
                     For lagRow = 1 To _spParams.NumRows
                         nextRow = lagRow + 1

@@ -27,98 +27,98 @@ Namespace Reporting
             parms.NumGroups = 1
             ReDim parms.GroupName(1)
             parms.GroupName(1) = StringTable.ReadString(121486)
-            parms.Labels.G = StringTable.ReadString(121486)
-            parms.Labels.T1 = ""
-            parms.Labels.T2 = ""
-            parms.Labels.InitializeVariableNumber(0, 0, 0)
+            parms.Labels.GroupLabel = StringTable.ReadString(121486)
+            parms.Labels.TextLabel1 = ""
+            parms.Labels.TextLabel2 = ""
+            parms.Labels.LoadVariableInfo(0, 0, 0)
             Select Case plotType
                 Case 1
 
                     parms.NumRows = model.Nobs
                     parms.Labels.XVar = model.Mdl.VLab(model.YPos)
                     parms.Labels.YVar = model.Mdl.VLab(model.YPos)
-                    parms.Labels.X = StringTable.ReadString(981386)
-                    parms.Labels.Y = StringTable.ReadString(566612) & parms.Labels.YVar
-                    parms.Labels.T = StringTable.ReadString(1214831) & parms.Labels.Y & StringTable.ReadString(566694) & parms.Labels.X
+                    parms.Labels.LabelX = StringTable.ReadString(981386)
+                    parms.Labels.LabelY = StringTable.ReadString(566612) & parms.Labels.YVar
+                    parms.Labels.LabelT = StringTable.ReadString(1214831) & parms.Labels.LabelY & StringTable.ReadString(566694) & parms.Labels.LabelX
                     parms.OutMsg = StringTable.ReadString(1214882)
 
                 Case 2
                     parms.NumRows = model.Nobs
                     parms.Labels.XVar = StringTable.ReadString(10584)
                     parms.Labels.YVar = model.Mdl.VLab(model.YPos)
-                    parms.Labels.X = StringTable.ReadString(10584)
-                    parms.Labels.Y = StringTable.ReadString(37525) & model.MdlTitle & StringTable.ReadString(1214947) & parms.Labels.YVar
-                    parms.Labels.T = parms.Labels.Y & StringTable.ReadString(566694) & parms.Labels.X
+                    parms.Labels.LabelX = StringTable.ReadString(10584)
+                    parms.Labels.LabelY = StringTable.ReadString(37525) & model.MdlTitle & StringTable.ReadString(1214947) & parms.Labels.YVar
+                    parms.Labels.LabelT = parms.Labels.LabelY & StringTable.ReadString(566694) & parms.Labels.LabelX
                     parms.OutMsg = StringTable.ReadString(981333)
 
                 Case 3
                     parms.NumRows = model.Nobs
                     parms.Labels.XVar = StringTable.ReadString(889205)
                     parms.Labels.YVar = model.Mdl.VLab(model.YPos)
-                    parms.Labels.X = parms.Labels.XVar
-                    parms.Labels.Y = StringTable.ReadString(37525) & model.MdlTitle & StringTable.ReadString(1214978) & parms.Labels.YVar
-                    parms.Labels.T = parms.Labels.Y & StringTable.ReadString(566694) & parms.Labels.X
+                    parms.Labels.LabelX = parms.Labels.XVar
+                    parms.Labels.LabelY = StringTable.ReadString(37525) & model.MdlTitle & StringTable.ReadString(1214978) & parms.Labels.YVar
+                    parms.Labels.LabelT = parms.Labels.LabelY & StringTable.ReadString(566694) & parms.Labels.LabelX
                     parms.OutMsg = StringTable.ReadString(1215007)
 
                 Case 4
                     parms.NumRows = model.Nobs
                     parms.Labels.YVar = model.Mdl.VLab(model.YPos)
                     parms.Labels.XVar = StringTable.ReadString(931597) & parms.Labels.YVar & StringTable.ReadString(37224)
-                    parms.Labels.X = parms.Labels.XVar
-                    parms.Labels.Y = StringTable.ReadString(37525) & model.MdlTitle & StringTable.ReadString(1214947) & parms.Labels.YVar
-                    parms.Labels.T = parms.Labels.Y & StringTable.ReadString(566694) & parms.Labels.X
+                    parms.Labels.LabelX = parms.Labels.XVar
+                    parms.Labels.LabelY = StringTable.ReadString(37525) & model.MdlTitle & StringTable.ReadString(1214947) & parms.Labels.YVar
+                    parms.Labels.LabelT = parms.Labels.LabelY & StringTable.ReadString(566694) & parms.Labels.LabelX
                     parms.OutMsg = StringTable.ReadString(931610)
-                    parms.Labels.InitializeVariableNumber(model.Mdl.Vars(model.YPos).Var.VarNo, 0, 0)
+                    parms.Labels.LoadVariableInfo(model.Mdl.Vars(model.YPos).Var.VarNo, 0, 0)
 
                 Case 5
 
                     parms.NumRows = model.Nobs
                     parms.Labels.XVar = model.Mdl.XLab(xIndex)
                     parms.Labels.YVar = model.Mdl.VLab(model.YPos)
-                    parms.Labels.X = parms.Labels.XVar
-                    parms.Labels.Y = StringTable.ReadString(37525) & model.MdlTitle & StringTable.ReadString(1214947) & parms.Labels.YVar
-                    parms.Labels.T = parms.Labels.Y & StringTable.ReadString(566694) & parms.Labels.X
+                    parms.Labels.LabelX = parms.Labels.XVar
+                    parms.Labels.LabelY = StringTable.ReadString(37525) & model.MdlTitle & StringTable.ReadString(1214947) & parms.Labels.YVar
+                    parms.Labels.LabelT = parms.Labels.LabelY & StringTable.ReadString(566694) & parms.Labels.LabelX
                     parms.OutMsg = StringTable.ReadString(931663)
                     ' The df entry is offset by the intercept. A variable number is set only when
                     ' the term holds exactly one variable; otherwise it stays at the zero set
                     ' above.
                     If (model.Mdl.df(xIndex + model.Mdl.Intercept).NumVars = 1) Then
-                        parms.Labels.InitializeVariableNumber(model.Mdl.Vars(model.Mdl.df(xIndex + model.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
+                        parms.Labels.LoadVariableInfo(model.Mdl.Vars(model.Mdl.df(xIndex + model.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
                     End If
                 Case 6
 
                     parms.NumRows = model.Nobs
                     parms.Labels.XVar = model.Mdl.XLab(xIndex)
                     parms.Labels.YVar = model.Mdl.VLab(model.YPos)
-                    parms.Labels.X = parms.Labels.XVar
-                    parms.Labels.Y = StringTable.ReadString(1163030) & parms.Labels.YVar
-                    parms.Labels.T = parms.Labels.Y & StringTable.ReadString(566694) & parms.Labels.X
+                    parms.Labels.LabelX = parms.Labels.XVar
+                    parms.Labels.LabelY = StringTable.ReadString(1163030) & parms.Labels.YVar
+                    parms.Labels.LabelT = parms.Labels.LabelY & StringTable.ReadString(566694) & parms.Labels.LabelX
                     parms.OutMsg = StringTable.ReadString(981265)
                     If (model.Mdl.df(xIndex + model.Mdl.Intercept).NumVars = 1) Then
-                        parms.Labels.InitializeVariableNumber(model.Mdl.Vars(model.Mdl.df(xIndex + model.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
+                        parms.Labels.LoadVariableInfo(model.Mdl.Vars(model.Mdl.df(xIndex + model.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
                     End If
                 Case 7
                     parms.NumRows = model.Nobs
                     parms.Labels.XVar = model.Mdl.XLab(xIndex)
                     parms.Labels.YVar = model.Mdl.VLab(model.YPos)
-                    parms.Labels.X = parms.Labels.XVar
-                    parms.Labels.Y = StringTable.ReadString(1215058) & parms.Labels.YVar
-                    parms.Labels.T = parms.Labels.Y & StringTable.ReadString(566694) & parms.Labels.X
+                    parms.Labels.LabelX = parms.Labels.XVar
+                    parms.Labels.LabelY = StringTable.ReadString(1215058) & parms.Labels.YVar
+                    parms.Labels.LabelT = parms.Labels.LabelY & StringTable.ReadString(566694) & parms.Labels.LabelX
                     parms.OutMsg = StringTable.ReadString(1215101)
                     If (model.Mdl.df(xIndex + model.Mdl.Intercept).NumVars = 1) Then
-                        parms.Labels.InitializeVariableNumber(model.Mdl.Vars(model.Mdl.df(xIndex + model.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
+                        parms.Labels.LoadVariableInfo(model.Mdl.Vars(model.Mdl.df(xIndex + model.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
                     End If
                 Case 8
                     parms.NumRows = model.Nobs
                     parms.Labels.XVar = model.Mdl.XLab(xIndex)
                     parms.Labels.YVar = model.Mdl.VLab(model.YPos)
-                    parms.Labels.X = parms.Labels.XVar
-                    parms.Labels.Y = parms.Labels.YVar
-                    parms.Labels.T = parms.Labels.Y & StringTable.ReadString(566694) & parms.Labels.X
+                    parms.Labels.LabelX = parms.Labels.XVar
+                    parms.Labels.LabelY = parms.Labels.YVar
+                    parms.Labels.LabelT = parms.Labels.LabelY & StringTable.ReadString(566694) & parms.Labels.LabelX
                     parms.OutMsg = StringTable.ReadString(981132)
                     Dim xVarNo As Integer = 0
                     If (model.Mdl.df(xIndex + model.Mdl.Intercept).NumVars = 1) Then xVarNo = model.Mdl.Vars(model.Mdl.df(xIndex + model.Mdl.Intercept).VarId(1)).Var.VarNo
-                    parms.Labels.InitializeVariableNumber(xVarNo, model.Mdl.Vars(model.YPos).Var.VarNo, 0)
+                    parms.Labels.LoadVariableInfo(xVarNo, model.Mdl.Vars(model.YPos).Var.VarNo, 0)
 
 
             End Select

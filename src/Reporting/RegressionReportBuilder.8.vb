@@ -78,55 +78,55 @@ Partial Friend NotInheritable Class RegressionReportBuilder
         parms.NumGroups = 1
         ReDim parms.GroupName(1)
         parms.GroupName(1) = StringTable.ReadString(121486)
-        parms.Labels.G = StringTable.ReadString(121486)
-        parms.Labels.T1 = ""
-        parms.Labels.T2 = ""
-        parms.Labels.SetVariableNumbers(0, 0, 0)
+        parms.Labels.GroupLabel = StringTable.ReadString(121486)
+        parms.Labels.TextLabel1 = ""
+        parms.Labels.TextLabel2 = ""
+        parms.Labels.LoadVariableInfo(0, 0, 0)
         Select Case plotType
             Case 1
                 parms.NumRows = _modelResults.Nobs
                 parms.Labels.XVar = _modelResults.Mdl.VLab(_modelResults.YPos)
                 parms.Labels.YVar = _modelResults.Mdl.VLab(_modelResults.YPos)
-                parms.Labels.X = StringTable.ReadString(981386)
-                parms.Labels.Y = StringTable.ReadString(566612) & parms.Labels.YVar
-                parms.Labels.T = StringTable.ReadString(1214831) & parms.Labels.Y & StringTable.ReadString(566694) & parms.Labels.X
+                parms.Labels.LabelX = StringTable.ReadString(981386)
+                parms.Labels.LabelY = StringTable.ReadString(566612) & parms.Labels.YVar
+                parms.Labels.LabelT = StringTable.ReadString(1214831) & parms.Labels.LabelY & StringTable.ReadString(566694) & parms.Labels.LabelX
                 parms.OutMsg = StringTable.ReadString(1214882)
             Case 2 'Residual Vs. Row No.
                 parms.NumRows = _modelResults.Nobs
                 parms.Labels.XVar = StringTable.ReadString(10584)
                 parms.Labels.YVar = _modelResults.Mdl.VLab(_modelResults.YPos)
-                parms.Labels.X = StringTable.ReadString(10584)
-                parms.Labels.Y = StringTable.ReadString(566612) & parms.Labels.YVar
-                parms.Labels.T = parms.Labels.Y & StringTable.ReadString(566694) & parms.Labels.X
+                parms.Labels.LabelX = StringTable.ReadString(10584)
+                parms.Labels.LabelY = StringTable.ReadString(566612) & parms.Labels.YVar
+                parms.Labels.LabelT = parms.Labels.LabelY & StringTable.ReadString(566694) & parms.Labels.LabelX
                 parms.OutMsg = StringTable.ReadString(981333)
             Case 4 'Residual Vs. Yhat
                 parms.NumRows = _modelResults.Nobs
                 parms.Labels.YVar = _modelResults.Mdl.VLab(_modelResults.YPos)
                 parms.Labels.XVar = StringTable.ReadString(1050181) & parms.Labels.YVar
-                parms.Labels.X = parms.Labels.XVar
-                parms.Labels.Y = StringTable.ReadString(566612) & parms.Labels.YVar
-                parms.Labels.T = parms.Labels.Y & StringTable.ReadString(566694) & parms.Labels.X
+                parms.Labels.LabelX = parms.Labels.XVar
+                parms.Labels.LabelY = StringTable.ReadString(566612) & parms.Labels.YVar
+                parms.Labels.LabelT = parms.Labels.LabelY & StringTable.ReadString(566694) & parms.Labels.LabelX
                 parms.OutMsg = StringTable.ReadString(1269357)
             Case 5 'Residuals Vs. X
                 parms.NumRows = _modelResults.Nobs
                 parms.Labels.XVar = _modelResults.Mdl.XLab(xIndex)
                 parms.Labels.YVar = _modelResults.Mdl.VLab(_modelResults.YPos)
-                parms.Labels.X = parms.Labels.XVar
-                parms.Labels.Y = StringTable.ReadString(566612) & parms.Labels.YVar
-                parms.Labels.T = parms.Labels.Y & StringTable.ReadString(566694) & parms.Labels.X
+                parms.Labels.LabelX = parms.Labels.XVar
+                parms.Labels.LabelY = StringTable.ReadString(566612) & parms.Labels.YVar
+                parms.Labels.LabelT = parms.Labels.LabelY & StringTable.ReadString(566694) & parms.Labels.LabelX
                 parms.OutMsg = StringTable.ReadString(931663)
                 ' A variable number is set only when the term at xIndex, offset by Intercept, is
                 ' built from exactly one variable.
                 If _modelResults.Mdl.df(xIndex + _modelResults.Mdl.Intercept).NumVars = 1 Then
-                    parms.Labels.SetVariableNumbers(_modelResults.Mdl.Vars(_modelResults.Mdl.df(xIndex + _modelResults.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
+                    parms.Labels.LoadVariableInfo(_modelResults.Mdl.Vars(_modelResults.Mdl.df(xIndex + _modelResults.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
                 End If
             Case 8
                 parms.NumRows = _modelResults.Nobs
                 parms.Labels.XVar = _modelResults.Mdl.XLab(xIndex)
                 parms.Labels.YVar = _modelResults.Mdl.VLab(_modelResults.YPos)
-                parms.Labels.X = parms.Labels.XVar
-                parms.Labels.Y = parms.Labels.YVar
-                parms.Labels.T = parms.Labels.Y & StringTable.ReadString(566694) & parms.Labels.X
+                parms.Labels.LabelX = parms.Labels.XVar
+                parms.Labels.LabelY = parms.Labels.YVar
+                parms.Labels.LabelT = parms.Labels.LabelY & StringTable.ReadString(566694) & parms.Labels.LabelX
                 parms.OutMsg = StringTable.ReadString(1271941)
                 Dim xVarNo As Integer
                 xVarNo = 0
@@ -134,7 +134,7 @@ Partial Friend NotInheritable Class RegressionReportBuilder
                 If _modelResults.Mdl.df(xIndex + _modelResults.Mdl.Intercept).NumVars = 1 Then
                     xVarNo = _modelResults.Mdl.Vars(_modelResults.Mdl.df(xIndex + _modelResults.Mdl.Intercept).VarId(1)).Var.VarNo
                 End If
-                parms.Labels.SetVariableNumbers(xVarNo, _modelResults.Mdl.Vars(_modelResults.YPos).Var.VarNo, 0)
+                parms.Labels.LoadVariableInfo(xVarNo, _modelResults.Mdl.Vars(_modelResults.YPos).Var.VarNo, 0)
         End Select
 
         Dim pointCount As Integer

@@ -66,89 +66,89 @@ Partial Friend NotInheritable Class RegressionReportWriter
             .NumGroups = 1
             ReDim .GroupName(1)
             .GroupName(1) = StringTable.ReadString(121486)
-            .Labels.G = StringTable.ReadString(121486)
-            .Labels.T1 = ""
-            .Labels.T2 = ""
-            .Labels.SetLabels(0, 0, 0)
+            .Labels.GroupLabel = StringTable.ReadString(121486)
+            .Labels.TextLabel1 = ""
+            .Labels.TextLabel2 = ""
+            .Labels.LoadVariableInfo(0, 0, 0)
 
             Select Case pt
                 Case 1
                     .NumRows = _modelResult.Nobs
                     .Labels.XVar = _modelResult.Mdl.VLab(_modelResult.YPos)
                     .Labels.YVar = _modelResult.Mdl.VLab(_modelResult.YPos)
-                    .Labels.X = StringTable.ReadString(981386)
-                    .Labels.Y = StringTable.ReadString(566612) + .Labels.YVar
-                    .Labels.T = StringTable.ReadString(1214831) + .Labels.Y + StringTable.ReadString(566694) + .Labels.X
+                    .Labels.LabelX = StringTable.ReadString(981386)
+                    .Labels.LabelY = StringTable.ReadString(566612) + .Labels.YVar
+                    .Labels.LabelT = StringTable.ReadString(1214831) + .Labels.LabelY + StringTable.ReadString(566694) + .Labels.LabelX
                     .OutMsg = StringTable.ReadString(1214882)
                 Case 2
                     .NumRows = _modelResult.Nobs
                     .Labels.XVar = StringTable.ReadString(10584)
                     .Labels.YVar = _modelResult.Mdl.VLab(_modelResult.YPos)
-                    .Labels.X = StringTable.ReadString(10584)
-                    .Labels.Y = StringTable.ReadString(566612) + .Labels.YVar
-                    .Labels.T = .Labels.Y + StringTable.ReadString(566694) + .Labels.X
+                    .Labels.LabelX = StringTable.ReadString(10584)
+                    .Labels.LabelY = StringTable.ReadString(566612) + .Labels.YVar
+                    .Labels.LabelT = .Labels.LabelY + StringTable.ReadString(566694) + .Labels.LabelX
                     .OutMsg = StringTable.ReadString(981333)
                 Case 3
                     .NumRows = _modelResult.Nobs
                     .Labels.XVar = StringTable.ReadString(889205)
                     .Labels.YVar = _modelResult.Mdl.VLab(_modelResult.YPos)
-                    .Labels.X = .Labels.XVar
-                    .Labels.Y = StringTable.ReadString(1163030) + .Labels.YVar
-                    .Labels.T = .Labels.Y + StringTable.ReadString(566694) + .Labels.X
+                    .Labels.LabelX = .Labels.XVar
+                    .Labels.LabelY = StringTable.ReadString(1163030) + .Labels.YVar
+                    .Labels.LabelT = .Labels.LabelY + StringTable.ReadString(566694) + .Labels.LabelX
                     .OutMsg = StringTable.ReadString(1215007)
                 Case 4
                     .NumRows = _modelResult.Nobs
                     .Labels.YVar = _modelResult.Mdl.VLab(_modelResult.YPos)
                     .Labels.XVar = StringTable.ReadString(931597) + .Labels.YVar + StringTable.ReadString(37224)
-                    .Labels.X = .Labels.XVar
-                    .Labels.Y = StringTable.ReadString(566612) + .Labels.YVar
-                    .Labels.T = .Labels.Y + StringTable.ReadString(566694) + .Labels.X
+                    .Labels.LabelX = .Labels.XVar
+                    .Labels.LabelY = StringTable.ReadString(566612) + .Labels.YVar
+                    .Labels.LabelT = .Labels.LabelY + StringTable.ReadString(566694) + .Labels.LabelX
                     .OutMsg = StringTable.ReadString(931610)
                     ' Leverage plots label points by the response variable.
-                    .Labels.SetLabels(_modelResult.Mdl.Vars(_modelResult.YPos).Var.VarNo, 0, 0)
+                    .Labels.LoadVariableInfo(_modelResult.Mdl.Vars(_modelResult.YPos).Var.VarNo, 0, 0)
                 Case 5
                     .NumRows = _modelResult.Nobs
                     .Labels.XVar = _modelResult.Mdl.XLab(vpj)
                     .Labels.YVar = _modelResult.Mdl.VLab(_modelResult.YPos)
-                    .Labels.X = .Labels.XVar
-                    .Labels.Y = StringTable.ReadString(566612) + .Labels.YVar
-                    .Labels.T = .Labels.Y + StringTable.ReadString(566694) + .Labels.X
+                    .Labels.LabelX = .Labels.XVar
+                    .Labels.LabelY = StringTable.ReadString(566612) + .Labels.YVar
+                    .Labels.LabelT = .Labels.LabelY + StringTable.ReadString(566694) + .Labels.LabelX
                     .OutMsg = StringTable.ReadString(931663)
                     ' df is indexed with the intercept offset added. The predictor's variable
                     ' label is set only when the term is built from a single variable.
-                    If (_modelResult.Mdl.df(vpj + _modelResult.Mdl.Intercept).NumVars = 1) Then .Labels.SetLabels(_modelResult.Mdl.Vars(_modelResult.Mdl.df(vpj + _modelResult.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
+                    If (_modelResult.Mdl.df(vpj + _modelResult.Mdl.Intercept).NumVars = 1) Then .Labels.LoadVariableInfo(_modelResult.Mdl.Vars(_modelResult.Mdl.df(vpj + _modelResult.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
                 Case 6
                     .NumRows = _modelResult.Nobs
                     .Labels.XVar = _modelResult.Mdl.XLab(vpj)
                     .Labels.YVar = _modelResult.Mdl.VLab(_modelResult.YPos)
-                    .Labels.X = .Labels.XVar
-                    .Labels.Y = StringTable.ReadString(1163030) + .Labels.YVar
-                    .Labels.T = .Labels.Y + StringTable.ReadString(566694) + .Labels.X
+                    .Labels.LabelX = .Labels.XVar
+                    .Labels.LabelY = StringTable.ReadString(1163030) + .Labels.YVar
+                    .Labels.LabelT = .Labels.LabelY + StringTable.ReadString(566694) + .Labels.LabelX
                     .OutMsg = StringTable.ReadString(981265)
-                    If (_modelResult.Mdl.df(vpj + _modelResult.Mdl.Intercept).NumVars = 1) Then .Labels.SetLabels(_modelResult.Mdl.Vars(_modelResult.Mdl.df(vpj + _modelResult.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
+                    If (_modelResult.Mdl.df(vpj + _modelResult.Mdl.Intercept).NumVars = 1) Then .Labels.LoadVariableInfo(_modelResult.Mdl.Vars(_modelResult.Mdl.df(vpj + _modelResult.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
                 Case 7
                     .NumRows = _modelResult.Nobs
                     .Labels.XVar = _modelResult.Mdl.XLab(vpj)
                     .Labels.YVar = _modelResult.Mdl.VLab(_modelResult.YPos)
-                    .Labels.X = .Labels.XVar
-                    .Labels.Y = StringTable.ReadString(1215058) + .Labels.YVar
-                    .Labels.T = .Labels.Y + StringTable.ReadString(566694) + .Labels.X
+                    .Labels.LabelX = .Labels.XVar
+                    .Labels.LabelY = StringTable.ReadString(1215058) + .Labels.YVar
+                    .Labels.LabelT = .Labels.LabelY + StringTable.ReadString(566694) + .Labels.LabelX
                     .OutMsg = StringTable.ReadString(1215101)
-                    If (_modelResult.Mdl.df(vpj + _modelResult.Mdl.Intercept).NumVars = 1) Then .Labels.SetLabels(_modelResult.Mdl.Vars(_modelResult.Mdl.df(vpj + _modelResult.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
+                    If (_modelResult.Mdl.df(vpj + _modelResult.Mdl.Intercept).NumVars = 1) Then .Labels.LoadVariableInfo(_modelResult.Mdl.Vars(_modelResult.Mdl.df(vpj + _modelResult.Mdl.Intercept).VarId(1)).Var.VarNo, 0, 0)
                 Case 8
                     .NumRows = _modelResult.Nobs
                     .Labels.XVar = _modelResult.Mdl.XLab(vpj)
                     .Labels.YVar = _modelResult.Mdl.VLab(_modelResult.YPos)
-                    .Labels.X = .Labels.XVar
-                    .Labels.Y = .Labels.YVar
-                    .Labels.T = .Labels.Y + StringTable.ReadString(566694) + .Labels.X
+                    .Labels.LabelX = .Labels.XVar
+                    .Labels.LabelY = .Labels.YVar
+                    .Labels.LabelT = .Labels.LabelY + StringTable.ReadString(566694) + .Labels.LabelX
                     .OutMsg = StringTable.ReadString(981132)
 
                     Dim VN1 As Integer = 0
                     If (_modelResult.Mdl.df(vpj + _modelResult.Mdl.Intercept).NumVars = 1) Then VN1 = _modelResult.Mdl.Vars(_modelResult.Mdl.df(vpj + _modelResult.Mdl.Intercept).VarId(1)).Var.VarNo
                     ' When the term spans more than one variable, 0 is passed in place of the
                     ' predictor's variable number. The response variable is passed either way.
-                    .Labels.SetLabels(VN1, _modelResult.Mdl.Vars(_modelResult.YPos).Var.VarNo, 0)
+                    .Labels.LoadVariableInfo(VN1, _modelResult.Mdl.Vars(_modelResult.YPos).Var.VarNo, 0)
             End Select
         End With
 

@@ -15,15 +15,15 @@ Partial Friend NotInheritable Class ReportBuilder4
         parms.GroupName(1) = StringTable.ReadString(121486)
         parms.Labels.XVar = StringTable.ReadString(834020)
         parms.Labels.YVar = StringTable.ReadString(181901)
-        parms.Labels.T = StringTable.ReadString(596590)
+        parms.Labels.LabelT = StringTable.ReadString(596590)
         parms.DataLabelVar = 0
-        parms.Labels.X = parms.Labels.XVar
-        parms.Labels.Y = parms.Labels.YVar
-        parms.Labels.T1 = ""
-        parms.Labels.T2 = ""
-        parms.Labels.G = StringTable.ReadString(26756)
-        parms.OutMsg = parms.Labels.T
-        parms.Labels.SetOptions(0, 0, 0)
+        parms.Labels.LabelX = parms.Labels.XVar
+        parms.Labels.LabelY = parms.Labels.YVar
+        parms.Labels.TextLabel1 = ""
+        parms.Labels.TextLabel2 = ""
+        parms.Labels.GroupLabel = StringTable.ReadString(26756)
+        parms.OutMsg = parms.Labels.LabelT
+        parms.Labels.LoadVariableInfo(0, 0, 0)
         ' VB's CInt rounds halves to even, so an odd n can round up: n=7 gives 3.5→4, while
         ' otherHalf is 3. Taking the smaller value always leaves half = n\2.
         Dim half As Integer = CInt(n / 2)

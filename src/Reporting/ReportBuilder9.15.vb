@@ -45,19 +45,19 @@ Partial Friend NotInheritable Class ReportBuilder9
 		ci.Labels.YVar = ProcDataHelpers.GetVarDisplayName(_factors(2), VariableIndex, 0)
 
 		'   Define plot title.
-		ci.Labels.T = StringTable.ReadString(935230) & ci.Labels.XVar & StringTable.ReadString(536181) & ci.Labels.YVar
+		ci.Labels.LabelT = StringTable.ReadString(935230) & ci.Labels.XVar & StringTable.ReadString(536181) & ci.Labels.YVar
 
 		'  Set the data label.  0=do not display.
 		ci.DataLabelVar = 0
 
 		'  Adjust row and column labels.
-		ci.Labels.X = ci.Labels.XVar
-		ci.Labels.Y = ci.Labels.YVar
-		ci.Labels.T1 = ""
-		ci.Labels.T2 = ""
-		ci.Labels.G = StringTable.ReadString(999197)
+		ci.Labels.LabelX = ci.Labels.XVar
+		ci.Labels.LabelY = ci.Labels.YVar
+		ci.Labels.TextLabel1 = ""
+		ci.Labels.TextLabel2 = ""
+		ci.Labels.GroupLabel = StringTable.ReadString(999197)
 
-		ci.OutMsg = ci.Labels.T
+		ci.OutMsg = ci.Labels.LabelT
 
 		' The first plot passes the variable numbers of both factors, while the difference plot
 		' passes zeros.
@@ -155,19 +155,19 @@ Partial Friend NotInheritable Class ReportBuilder9
 		ci.Labels.YVar = StringTable.ReadString(1010930) & Curves(1).Label & StringTable.ReadString(1753) & Curves(2).Label & StringTable.ReadString(37224)
 
 		'   Define plot title.
-		ci.Labels.T = StringTable.ReadString(935230) & ci.Labels.XVar & StringTable.ReadString(536181) & ci.Labels.YVar
+		ci.Labels.LabelT = StringTable.ReadString(935230) & ci.Labels.XVar & StringTable.ReadString(536181) & ci.Labels.YVar
 
 		'  Set the data label.  0=do not display.
 		ci.DataLabelVar = 0
 
 		'  Adjust row and column labels.
-		ci.Labels.X = ci.Labels.XVar
-		ci.Labels.Y = ci.Labels.YVar
-		ci.Labels.T1 = ""
-		ci.Labels.T2 = ""
-		ci.Labels.G = StringTable.ReadString(999197)
+		ci.Labels.LabelX = ci.Labels.XVar
+		ci.Labels.LabelY = ci.Labels.YVar
+		ci.Labels.TextLabel1 = ""
+		ci.Labels.TextLabel2 = ""
+		ci.Labels.GroupLabel = StringTable.ReadString(999197)
 
-		ci.OutMsg = ci.Labels.T
+		ci.OutMsg = ci.Labels.LabelT
 
 		'  Set the last three items to zero to indicate that we are no longer using these parameters.
 		ci.Labels.LoadVariableInfo(0, 0, 0)

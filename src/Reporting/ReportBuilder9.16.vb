@@ -37,16 +37,16 @@ Partial Friend NotInheritable Class ReportBuilder9
             ReDim SI.GroupName(N2(I2))
             SI.Labels.XVar = "Case Number"
             SI.Labels.YVar = "Value"
-            SI.Labels.T = "Iteration " + I2.ToString
+            SI.Labels.LabelT = "Iteration " + I2.ToString
             SI.DataLabelVar = 0
-            SI.Labels.X = SI.Labels.XVar
-            SI.Labels.Y = SI.Labels.YVar
-            SI.Labels.T1 = ""
-            SI.Labels.T2 = ""
-            SI.Labels.G = "Group"
-            SI.OutMsg = SI.Labels.T
+            SI.Labels.LabelX = SI.Labels.XVar
+            SI.Labels.LabelY = SI.Labels.YVar
+            SI.Labels.TextLabel1 = ""
+            SI.Labels.TextLabel2 = ""
+            SI.Labels.GroupLabel = "Group"
+            SI.OutMsg = SI.Labels.LabelT
 
-            SI.Labels.Initialize(0, 0, 0)
+            SI.Labels.LoadVariableInfo(0, 0, 0)
             With _panelObjects(43)
                 SI.PlotSubType = .PlotSubType
                 SI.ShowRadiusPct = .ShowRadiusPct

@@ -1232,7 +1232,7 @@ Module ScatterPlot3DModule
             Result = Result & Delim & Line(g).Serialize()
          Next
          Result = Result & Delim & Labs.SerializeFiveTitles()
-         Result = Result & Delim & Legend.Serialize()
+         Result = Result & Delim & Legend.ToFingerprint()
          ' This loop is inclusive at both ends, so it writes NumPaintListBoxOrder + 1 values: 49
          ' with the default of 48.
          For g = 0 To NumPaintListBoxOrder

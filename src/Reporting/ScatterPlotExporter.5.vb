@@ -99,14 +99,14 @@ Partial Friend NotInheritable Class ScatterPlotExporter
         End If
         InParms.Labels.XVar = "X" & XVariableIndex
         InParms.Labels.YVar = "X" & YVariableIndex
-        InParms.Labels.T = "Scatter Plot of " & InParms.Labels.YVar & " vs " & InParms.Labels.XVar
+        InParms.Labels.LabelT = "Scatter Plot of " & InParms.Labels.YVar & " vs " & InParms.Labels.XVar
         InParms.DataLabelVar = _Z3Type.One
-        InParms.Labels.X = InParms.Labels.XVar & "=" & Format(PercentX, "0.0") & "%"
-        InParms.Labels.Y = InParms.Labels.YVar & "=" & Format(PercentY, "0.0") & "%"
-        InParms.Labels.T1 = ("")
-        InParms.Labels.T2 = ("")
-        InParms.Labels.G = ("")
-        InParms.OutMsg = InParms.Labels.T
+        InParms.Labels.LabelX = InParms.Labels.XVar & "=" & Format(PercentX, "0.0") & "%"
+        InParms.Labels.LabelY = InParms.Labels.YVar & "=" & Format(PercentY, "0.0") & "%"
+        InParms.Labels.TextLabel1 = ("")
+        InParms.Labels.TextLabel2 = ("")
+        InParms.Labels.GroupLabel = ("")
+        InParms.OutMsg = InParms.Labels.LabelT
 
         With PanelObjects(PanelIndex)
             InParms.PlotSubType = .PlotSubType

@@ -114,21 +114,21 @@ Partial Friend NotInheritable Class ScatterPlotReport
             Parms.GroupName(i) = RowLabels(i)
         Next
 
-        Parms.Labels.G = StringTable.ReadString(145225)
-        Parms.Labels.T1 = ""
-        Parms.Labels.T2 = ""
+        Parms.Labels.GroupLabel = StringTable.ReadString(145225)
+        Parms.Labels.TextLabel1 = ""
+        Parms.Labels.TextLabel2 = ""
         ' One point per series and term. A SampleSize of 3 gives 9 points, stored from Data(1).
         ColumnCursor = SampleSize * SampleSize
         Parms.NumRows = ColumnCursor
         Parms.Labels.XVar = StringTable.ReadString(306714)
         Parms.Labels.YVar = RowLabels(LastIndex)
-        Parms.Labels.X = Parms.Labels.XVar
-        Parms.Labels.Y = Parms.Labels.YVar
-        Parms.Labels.T = StringTable.ReadString(1289605) & RowLabels(LastIndex)
+        Parms.Labels.LabelX = Parms.Labels.XVar
+        Parms.Labels.LabelY = Parms.Labels.YVar
+        Parms.Labels.LabelT = StringTable.ReadString(1289605) & RowLabels(LastIndex)
         Parms.OutMsg = StringTable.ReadString(625753)
 
         'set axis type and precision:
-        Parms.Labels.SetAxisPrecision(0, 0, 0)
+        Parms.Labels.LoadVariableInfo(0, 0, 0)
 
         GroupCount = 0
         '*     **** Add to plot array ****
@@ -184,20 +184,20 @@ Partial Friend NotInheritable Class ScatterPlotReport
             Parms.GroupName(i) = RowLabels(i)
         Next
 
-        Parms.Labels.G = StringTable.ReadString(145225)
-        Parms.Labels.T1 = ""
-        Parms.Labels.T2 = ""
+        Parms.Labels.GroupLabel = StringTable.ReadString(145225)
+        Parms.Labels.TextLabel1 = ""
+        Parms.Labels.TextLabel2 = ""
         ColumnCursor = SampleSize * SampleSize
         Parms.NumRows = ColumnCursor
         Parms.Labels.XVar = StringTable.ReadString(306714)
         Parms.Labels.YVar = RowLabels(LastIndex)
-        Parms.Labels.X = Parms.Labels.XVar
-        Parms.Labels.Y = Parms.Labels.YVar
-        Parms.Labels.T = StringTable.ReadString(1289636)
+        Parms.Labels.LabelX = Parms.Labels.XVar
+        Parms.Labels.LabelY = Parms.Labels.YVar
+        Parms.Labels.LabelT = StringTable.ReadString(1289636)
         Parms.OutMsg = StringTable.ReadString(1289499)
 
         'set axis type and precision:
-        Parms.Labels.SetAxisPrecision(0, 0, 0)
+        Parms.Labels.LoadVariableInfo(0, 0, 0)
 
         GroupCount = 0
         '*     **** Add to plot array ****

@@ -40,16 +40,16 @@ Partial Friend NotInheritable Class ScatterReport
         'YVar
         sp.Labels.YVar = "Y Variable"
         'Axes
-        sp.Labels.X = sp.Labels.XVar
-        sp.Labels.Y = sp.Labels.YVar
+        sp.Labels.LabelX = sp.Labels.XVar
+        sp.Labels.LabelY = sp.Labels.YVar
         'Title
-        sp.Labels.T = "Scatter Plot of " & VariableNames(VariableCount)
+        sp.Labels.LabelT = "Scatter Plot of " & VariableNames(VariableCount)
         'Groups
-        sp.Labels.G = "Group"
-        sp.Labels.T1 = ""
-        sp.Labels.T2 = ""
+        sp.Labels.GroupLabel = "Group"
+        sp.Labels.TextLabel1 = ""
+        sp.Labels.TextLabel2 = ""
 
-        sp.Labels.InitArrays(0, 0, 0)
+        sp.Labels.LoadVariableInfo(0, 0, 0)
 
         Dim pArray() As LegendStructures.PlotArrayType
         ' Rows are filled from index 1 and index 0 stays unused. With PointCount 3 and SampleTotal
@@ -127,16 +127,16 @@ Partial Friend NotInheritable Class ScatterReport
         'YVar
         sp.Labels.YVar = VariableNames(VariableCount)
         'Axes
-        sp.Labels.X = sp.Labels.XVar
-        sp.Labels.Y = sp.Labels.YVar
+        sp.Labels.LabelX = sp.Labels.XVar
+        sp.Labels.LabelY = sp.Labels.YVar
         'Title
-        sp.Labels.T = "Scatter Plot of Means for " & sp.Labels.YVar
+        sp.Labels.LabelT = "Scatter Plot of Means for " & sp.Labels.YVar
         'Groups
-        sp.Labels.G = "Group"
-        sp.Labels.T1 = ""
-        sp.Labels.T2 = ""
+        sp.Labels.GroupLabel = "Group"
+        sp.Labels.TextLabel1 = ""
+        sp.Labels.TextLabel2 = ""
 
-        sp.Labels.InitArrays(0, 0, 0)
+        sp.Labels.LoadVariableInfo(0, 0, 0)
 
         Dim pArray() As LegendStructures.PlotArrayType
         ReDim pArray(sp.NumRows)

@@ -812,7 +812,7 @@ Namespace Reporting
 
                 S &= d & Labs.SerializeFiveTitles
 
-                S &= d & Legend.Serialize
+                S &= d & Legend.ToFingerprint
 
                 ' Index 0 is included, giving NumPaintListBoxOrder + 1 values.
                 For i = 0 To NumPaintListBoxOrder
@@ -1614,7 +1614,7 @@ Namespace Reporting
         ''' </summary>
         Public Sub GenerateRandomData(ByRef Ex As ContourRenderer.ContourDataLimitsType, ByRef d As SurfacePlot3DInType)
 
-            d.PlotParams.Labels.Reset()
+            d.PlotParams.Labels.LoadLabels()
             d.PlotParams.NumRows = Ex.NumPoints
 
             ReDim d.XYZData(d.PlotParams.NumRows)

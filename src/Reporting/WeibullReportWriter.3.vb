@@ -148,15 +148,15 @@ Partial Friend NotInheritable Class WeibullReportWriter
             Cparms.GroupName(SurvivorIndex) = _groupNames(SurvivorIndex)
          Next
          Cparms.NumRows = Dataset.Groups(GroupIndex).N
-         Cparms.Labels.X = WeibullCalculator.GetDistributionName(Dataset.FirstRow) & StringTable.ReadString(1050971)
-         Cparms.Labels.Y = WeibullCalculator.BuildAnalysisMessage(Dataset)
-         Cparms.Labels.XVar = Cparms.Labels.X
-         Cparms.Labels.YVar = Cparms.Labels.Y
-         Cparms.Labels.T = WeibullCalculator.GetDistributionName(Dataset.FirstRow) & StringTable.ReadString(1050990)
-         Cparms.Labels.T2 = ShapeLabels(Dataset.Order) & StringTable.ReadString(566560) & _groupNames(GroupIndex)
-         Cparms.Labels.T1 = "" ' to replace Graph into Group 1 of
-         Cparms.Labels.G = ShapeLabels(Dataset.Order)
-         Cparms.Labels.SetVariable(0, _values(1).VarNo, 0)
+         Cparms.Labels.LabelX = WeibullCalculator.GetDistributionName(Dataset.FirstRow) & StringTable.ReadString(1050971)
+         Cparms.Labels.LabelY = WeibullCalculator.BuildAnalysisMessage(Dataset)
+         Cparms.Labels.XVar = Cparms.Labels.LabelX
+         Cparms.Labels.YVar = Cparms.Labels.LabelY
+         Cparms.Labels.LabelT = WeibullCalculator.GetDistributionName(Dataset.FirstRow) & StringTable.ReadString(1050990)
+         Cparms.Labels.TextLabel2 = ShapeLabels(Dataset.Order) & StringTable.ReadString(566560) & _groupNames(GroupIndex)
+         Cparms.Labels.TextLabel1 = "" ' to replace Graph into Group 1 of
+         Cparms.Labels.GroupLabel = ShapeLabels(Dataset.Order)
+         Cparms.Labels.LoadVariableInfo(0, _values(1).VarNo, 0)
          ' Element 0 is unused; kept points fill from 1 upward.
          Dim P3Params(Dataset.Groups(GroupIndex).N) As LegendStructures.PlotArrayType
          RecordCount = 0
@@ -202,15 +202,15 @@ Partial Friend NotInheritable Class WeibullReportWriter
             Cparms.GroupName(SurvivorIndex) = _groupNames(SurvivorIndex)
          Next
          Cparms.NumRows = Dataset.RowCount
-         Cparms.Labels.X = WeibullCalculator.GetDistributionName(ItemCount) & StringTable.ReadString(1050971)
-         Cparms.Labels.Y = WeibullCalculator.BuildAnalysisMessage(Dataset)
-         Cparms.Labels.XVar = Cparms.Labels.X
-         Cparms.Labels.YVar = Cparms.Labels.Y
-         Cparms.Labels.T = WeibullCalculator.GetDistributionName(ItemCount) & StringTable.ReadString(1050990)
-         Cparms.Labels.T2 = ""
-         Cparms.Labels.T1 = "" ' to replace Graph into Group 1 of
-         Cparms.Labels.G = ShapeLabels(Dataset.Order)
-         Cparms.Labels.SetVariable(0, _values(1).VarNo, 0)
+         Cparms.Labels.LabelX = WeibullCalculator.GetDistributionName(ItemCount) & StringTable.ReadString(1050971)
+         Cparms.Labels.LabelY = WeibullCalculator.BuildAnalysisMessage(Dataset)
+         Cparms.Labels.XVar = Cparms.Labels.LabelX
+         Cparms.Labels.YVar = Cparms.Labels.LabelY
+         Cparms.Labels.LabelT = WeibullCalculator.GetDistributionName(ItemCount) & StringTable.ReadString(1050990)
+         Cparms.Labels.TextLabel2 = ""
+         Cparms.Labels.TextLabel1 = "" ' to replace Graph into Group 1 of
+         Cparms.Labels.GroupLabel = ShapeLabels(Dataset.Order)
+         Cparms.Labels.LoadVariableInfo(0, _values(1).VarNo, 0)
          Dim P3Params(TimeIndexes(ItemCount)) As LegendStructures.PlotArrayType
          ' Every time point is plotted, and Group keeps each point tied to its series.
          For SurvivorIndex = 1 To TimeIndexes(ItemCount)

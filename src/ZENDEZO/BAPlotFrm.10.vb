@@ -177,13 +177,13 @@ Partial Public NotInheritable Class BAPlotFrm
                 ' example, row 2 reads _intArrayA(3). With no row selected, SelectedIndex is -1,
                 ' which reads _intArrayA(0).
                 GrpNum = _intArrayA(GetCheckedListBox1.SelectedIndex + 1)
-                With _plot.Legend.TLab(GrpNum)
+                With _plot.Legend.TextLabels(GrpNum)
                     .ShowSymbols = GetComboBox6.SelectedIndex
                 End With
 
             Case GetComboBox7.Name
                 GrpId = _intArrayA(GetCheckedListBox1.SelectedIndex + 1)
-                With _plot.Legend.TLab(GrpId)
+                With _plot.Legend.TextLabels(GrpId)
                     .LabelOrder = GetComboBox7.SelectedIndex
                 End With
 

@@ -20,7 +20,7 @@ Partial Public NotInheritable Class BAPlotFrm
 
 		' The checked state is written into Show first. The other controls are then filled from
 		' the stored label.
-		With _plot.Legend.GLab(SfIndex)
+		With _plot.Legend.GroupLabels(SfIndex)
 			If badState = False Then
 				.Show = 0
 				Panel17.Enabled = False
@@ -167,7 +167,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		If sf > 0 Then
 			Call ChartHelpers.FillComboFromDelimited(ComboBox4, txtlist(sf - 1))
 
-			With _plot.Legend.TLab(sf)
+			With _plot.Legend.TextLabels(sf)
 				If badState = False Then
 					.Show = 0
 					Panel16.Enabled = False
@@ -256,7 +256,7 @@ Partial Public NotInheritable Class BAPlotFrm
 
 		' Only indices from 1 to NumVLab are loaded. An unmapped entry of 0 is ignored.
 		If SfIndexV <= _plot.Legend.NumVLab And SfIndexV > 0 Then
-			With _plot.Legend.VLab(SfIndexV)
+			With _plot.Legend.ValueLabels2(SfIndexV)
 				' The panel follows the stored Show value rather than the item's checked state.
 				If .Show = 0 Then
 					GetPanel32.Enabled = False
@@ -325,7 +325,7 @@ Partial Public NotInheritable Class BAPlotFrm
 
 		' Only indices from 1 to NumSLab are loaded.
 		If SfIndexS <= _plot.Legend.NumSLab And SfIndexS > 0 Then
-			With _plot.Legend.SLab(SfIndexS)
+			With _plot.Legend.SymbolLabels(SfIndexS)
 				If badState = False Then
 					.Show = 0
 					GetPanel114.Enabled = False

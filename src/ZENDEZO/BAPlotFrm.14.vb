@@ -386,20 +386,20 @@ Partial Public NotInheritable Class BAPlotFrm
 
         ' The per-section legend options for GLab, TLab, VLab and SLab are read from index 1. The
         ' symbol size, width and length spins further down also read index 0.
-        BindCheckState(CheckBox1Alt, _plot.Legend.GLab(1).NewColumn)
-        BindCheckState(CheckBox45, _plot.Legend.TLab(1).NewColumn)
-        BindCheckState(CheckBox2Alt, _plot.Legend.VLab(1).NewColumn)
-        BindCheckState(CheckBox34, _plot.Legend.SLab(1).NewColumn)
+        BindCheckState(CheckBox1Alt, _plot.Legend.GroupLabels(1).NewColumn)
+        BindCheckState(CheckBox45, _plot.Legend.TextLabels(1).NewColumn)
+        BindCheckState(CheckBox2Alt, _plot.Legend.ValueLabels2(1).NewColumn)
+        BindCheckState(CheckBox34, _plot.Legend.SymbolLabels(1).NewColumn)
 
-        BindCheckState(CheckBox5Alt, Panel3Alt, _plot.Legend.GLab(1).ShowVertSpace)
-        BindCheckState(CheckBox6, Panel44, _plot.Legend.TLab(1).ShowVertSpace)
-        BindCheckState(CheckBox72Alt, Panel55, _plot.Legend.VLab(1).ShowVertSpace)
-        BindCheckState(CheckBox8, Panel63, _plot.Legend.SLab(1).ShowVertSpace)
+        BindCheckState(CheckBox5Alt, Panel3Alt, _plot.Legend.GroupLabels(1).ShowVertSpace)
+        BindCheckState(CheckBox6, Panel44, _plot.Legend.TextLabels(1).ShowVertSpace)
+        BindCheckState(CheckBox72Alt, Panel55, _plot.Legend.ValueLabels2(1).ShowVertSpace)
+        BindCheckState(CheckBox8, Panel63, _plot.Legend.SymbolLabels(1).ShowVertSpace)
 
-        BindCheckState(CheckBox9, Panel9Alt, _plot.Legend.GLab(1).CustomTitle)
-        BindCheckState(CheckBox102, Panel103, _plot.Legend.TLab(1).CustomTitle)
-        BindCheckState(CheckBox11Alt, Panel113, _plot.Legend.VLab(1).CustomTitle)
-        BindCheckState(CheckBox13Alt, Panel125, _plot.Legend.SLab(1).CustomTitle)
+        BindCheckState(CheckBox9, Panel9Alt, _plot.Legend.GroupLabels(1).CustomTitle)
+        BindCheckState(CheckBox102, Panel103, _plot.Legend.TextLabels(1).CustomTitle)
+        BindCheckState(CheckBox11Alt, Panel113, _plot.Legend.ValueLabels2(1).CustomTitle)
+        BindCheckState(CheckBox13Alt, Panel125, _plot.Legend.SymbolLabels(1).CustomTitle)
 
         legendTitlePrompt = StringTable.ReadString(60160)
         SetComboText(ComboBoxNC5, legendTitlePrompt, _plot.Legend.Label.Text)
@@ -479,8 +479,8 @@ Partial Public NotInheritable Class BAPlotFrm
         SetComboIndex(ComboBox2Alt, symbolSizePrompt, _plot.Legend.GLabUseActualSymSize)
         SetComboIndex(ComboBox42, squareSymbolPrompt, _plot.Legend.SLabDisplayAsSquares)
         SetComboIndex(ComboBox5Alt, symbolSizePrompt, _plot.Legend.SLabUseActualSymSize)
-        SetComboIndex(ComboBox7, labelOrderPrompt, _plot.Legend.TLab(1).LabelOrder)
-        BindTextBox(1, TextBox14, _plot.Legend.TLab(1).CombiningText)
+        SetComboIndex(ComboBox7, labelOrderPrompt, _plot.Legend.TextLabels(1).LabelOrder)
+        BindTextBox(1, TextBox14, _plot.Legend.TextLabels(1).CombiningText)
         SetComboIndex(ComboBox8, columnCountPrompt, _plot.Legend.NumColumns)
         SetComboIndex(ComboBox14, entryDirectionPrompt, _plot.Legend.EntryDirection)
 
@@ -508,7 +508,7 @@ Partial Public NotInheritable Class BAPlotFrm
         SetComboIndex(ComboBox1, groupColorPrompt, _plot.Legend.GLabColorSource)
         SetComboIndex(ComboBox3, labelColorPrompt, _plot.Legend.TLabColorSource)
         SetComboIndex(ComboBox2, widthSourcePrompt, _plot.Legend.TLabWidthSource)
-        SetComboIndex(ComboBox6, showSymbolsPrompt, _plot.Legend.TLab(1).ShowSymbols)
+        SetComboIndex(ComboBox6, showSymbolsPrompt, _plot.Legend.TextLabels(1).ShowSymbols)
         SetComboIndex(ComboBox5, labelColorPrompt, _plot.Legend.VLabColorSource)
         SetComboIndex(ComboBox22, StringTable.ReadString(61481), _plot.Legend.VLabWidthSource)
         SetComboIndex(ComboBox1Alt, symbolColorPrompt, _plot.Legend.SLabColorSource)
@@ -527,31 +527,31 @@ Partial Public NotInheritable Class BAPlotFrm
             Panel92.Enabled = True
         End If
 
-        SetSpinValue(SpinBox1Alt, _plot.Legend.GLab(1).VerticalSpace)
-        SetSpinValue(SpinBox23, _plot.Legend.TLab(1).VerticalSpace)
-        SetSpinValue(SpinBox34, _plot.Legend.VLab(1).VerticalSpace)
-        SetSpinValue(SpinBox43, _plot.Legend.SLab(1).VerticalSpace)
+        SetSpinValue(SpinBox1Alt, _plot.Legend.GroupLabels(1).VerticalSpace)
+        SetSpinValue(SpinBox23, _plot.Legend.TextLabels(1).VerticalSpace)
+        SetSpinValue(SpinBox34, _plot.Legend.ValueLabels2(1).VerticalSpace)
+        SetSpinValue(SpinBox43, _plot.Legend.SymbolLabels(1).VerticalSpace)
 
-        SetSpinValue(SpinBox1, _plot.Legend.GLab(0).SymbolSize)
-        SetSpinValue(MarginSpinBox, _plot.Legend.GLab(1).SymbolSize)
-        SetSpinValue(SpinBox12, _plot.Legend.SLab(0).SymbolSize)
-        SetSpinValue(SpinBox11, _plot.Legend.SLab(1).SymbolSize)
+        SetSpinValue(SpinBox1, _plot.Legend.GroupLabels(0).SymbolSize)
+        SetSpinValue(MarginSpinBox, _plot.Legend.GroupLabels(1).SymbolSize)
+        SetSpinValue(SpinBox12, _plot.Legend.SymbolLabels(0).SymbolSize)
+        SetSpinValue(SpinBox11, _plot.Legend.SymbolLabels(1).SymbolSize)
 
-        SetSpinValue(SpinBox5, _plot.Legend.TLab(0).Width)
-        SetSpinValue(SpinBox2, _plot.Legend.TLab(1).Width)
-        SetSpinValue(SpinBox4, _plot.Legend.TLab(0).Length)
-        SetSpinValue(SpinBox3, _plot.Legend.TLab(1).Length)
-        SetSpinValue(SpinBox32, _plot.Legend.VLab(0).Width)
-        SetSpinValue(SpinBox42, _plot.Legend.VLab(0).Length)
-        SetSpinValue(SpinBox2Alt, _plot.Legend.VLab(1).Width)
-        SetSpinValue(SpinBox15, _plot.Legend.VLab(1).Length)
+        SetSpinValue(SpinBox5, _plot.Legend.TextLabels(0).Width)
+        SetSpinValue(SpinBox2, _plot.Legend.TextLabels(1).Width)
+        SetSpinValue(SpinBox4, _plot.Legend.TextLabels(0).Length)
+        SetSpinValue(SpinBox3, _plot.Legend.TextLabels(1).Length)
+        SetSpinValue(SpinBox32, _plot.Legend.ValueLabels2(0).Width)
+        SetSpinValue(SpinBox42, _plot.Legend.ValueLabels2(0).Length)
+        SetSpinValue(SpinBox2Alt, _plot.Legend.ValueLabels2(1).Width)
+        SetSpinValue(SpinBox15, _plot.Legend.ValueLabels2(1).Length)
 
-        BindTextBox(1, TextBox15, _plot.Legend.GLab(1).Title.Text)
-        BindTextBox(1, TextBox22, _plot.Legend.TLab(1).Title.Text)
-        BindTextBox(1, TextBox32, _plot.Legend.VLab(1).Title.Text)
-        BindTextBox(1, TextBox1, _plot.Legend.SLab(1).Title.Text)
+        BindTextBox(1, TextBox15, _plot.Legend.GroupLabels(1).Title.Text)
+        BindTextBox(1, TextBox22, _plot.Legend.TextLabels(1).Title.Text)
+        BindTextBox(1, TextBox32, _plot.Legend.ValueLabels2(1).Title.Text)
+        BindTextBox(1, TextBox1, _plot.Legend.SymbolLabels(1).Title.Text)
 
-        BindTextBox(1, TextBox10, _plot.Legend.GLab(1).TxT.Text)
+        BindTextBox(1, TextBox10, _plot.Legend.GroupLabels(1).TxT.Text)
         entryTextPrompt = ""
         ' This maps On and Off to the opposite string order from the label-order block above: On
         ' reads 61540 and Off reads 61786. The prompt stays empty for any other setting.
@@ -561,30 +561,30 @@ Partial Public NotInheritable Class BAPlotFrm
             Case GlobalSettings.GlobalSettingsRecord.Off
                 entryTextPrompt = StringTable.ReadString(61786)
         End Select
-        SetComboText(ComboBox4, entryTextPrompt, _plot.Legend.TLab(1).TxT.Text)
-        BindTextBox(1, TextBox12, _plot.Legend.VLab(1).TxT.Text)
-        BindTextBox(1, TextBox2, _plot.Legend.SLab(1).TxT.Text)
+        SetComboText(ComboBox4, entryTextPrompt, _plot.Legend.TextLabels(1).TxT.Text)
+        BindTextBox(1, TextBox12, _plot.Legend.ValueLabels2(1).TxT.Text)
+        BindTextBox(1, TextBox2, _plot.Legend.SymbolLabels(1).TxT.Text)
 
         ' Custom legend entries
-        BindCheckState(CheckBox26, Panel10, _plot.Legend.GLab(1).CustomFont)
-        BindCheckState(CheckBox15Alt, Panel11, _plot.Legend.GLab(1).CustomLabel)
-        BindCheckState(CheckBox32, Panel9, _plot.Legend.GLab(1).CustomLayout)
-        BindCheckState(CheckBox14Alt, Panel43, _plot.Legend.GLab(1).CustomSize)
+        BindCheckState(CheckBox26, Panel10, _plot.Legend.GroupLabels(1).CustomFont)
+        BindCheckState(CheckBox15Alt, Panel11, _plot.Legend.GroupLabels(1).CustomLabel)
+        BindCheckState(CheckBox32, Panel9, _plot.Legend.GroupLabels(1).CustomLayout)
+        BindCheckState(CheckBox14Alt, Panel43, _plot.Legend.GroupLabels(1).CustomSize)
 
-        BindCheckState(CheckBox7, Panel74, _plot.Legend.TLab(1).ShowByGroups)
-        BindCheckState(CheckBox52, Panel15, _plot.Legend.TLab(1).CustomFont)
-        BindCheckState(CheckBox42, Panel14, _plot.Legend.TLab(1).CustomLayout)
-        BindCheckState(CheckBox72, Panel13, _plot.Legend.TLab(1).CustomWidth)
-        BindCheckState(CheckBox62, Panel122, _plot.Legend.TLab(1).CustomLength)
+        BindCheckState(CheckBox7, Panel74, _plot.Legend.TextLabels(1).ShowByGroups)
+        BindCheckState(CheckBox52, Panel15, _plot.Legend.TextLabels(1).CustomFont)
+        BindCheckState(CheckBox42, Panel14, _plot.Legend.TextLabels(1).CustomLayout)
+        BindCheckState(CheckBox72, Panel13, _plot.Legend.TextLabels(1).CustomWidth)
+        BindCheckState(CheckBox62, Panel122, _plot.Legend.TextLabels(1).CustomLength)
 
-        BindCheckState(CheckBox410, Panel73, _plot.Legend.VLab(1).CustomFont)
-        BindCheckState(CheckBox37, Panel6Alt, _plot.Legend.VLab(1).CustomLayout)
-        BindCheckState(CheckBox22Alt, Panel56, _plot.Legend.VLab(1).CustomWidth)
-        BindCheckState(CheckBox12Alt, Panel4, _plot.Legend.VLab(1).CustomLength)
+        BindCheckState(CheckBox410, Panel73, _plot.Legend.ValueLabels2(1).CustomFont)
+        BindCheckState(CheckBox37, Panel6Alt, _plot.Legend.ValueLabels2(1).CustomLayout)
+        BindCheckState(CheckBox22Alt, Panel56, _plot.Legend.ValueLabels2(1).CustomWidth)
+        BindCheckState(CheckBox12Alt, Panel4, _plot.Legend.ValueLabels2(1).CustomLength)
 
-        BindCheckState(CheckBox63, Panel13Alt, _plot.Legend.SLab(1).CustomFont)
-        BindCheckState(CheckBox55, Panel122Alt, _plot.Legend.SLab(1).CustomLayout)
-        BindCheckState(CheckBox54, Panel64, _plot.Legend.SLab(1).CustomSize)
+        BindCheckState(CheckBox63, Panel13Alt, _plot.Legend.SymbolLabels(1).CustomFont)
+        BindCheckState(CheckBox55, Panel122Alt, _plot.Legend.SymbolLabels(1).CustomLayout)
+        BindCheckState(CheckBox54, Panel64, _plot.Legend.SymbolLabels(1).CustomSize)
 
         ' Legend margins and spacing
         SetSpinValue(SpinBox10, _plot.Legend.MarginInside(0))

@@ -53,46 +53,46 @@ Partial Public NotInheritable Class BAPlotFrm
                 ' _plotOrder picks which half of a line setting to restore: 0 is the line itself,
                 ' 1 is its end decorations (LineAddEnds). Any other value restores nothing in the
                 ' line branches, but the redraw still runs.
-                _plot.Legend.GLab(0).TxT = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
+                _plot.Legend.GroupLabels(0).TxT = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
 			Case 20, 21
                 ' The list box position is zero-based, and GroupOrder maps it to a group number,
                 ' so index 0 of the list reads GroupOrder(1). Slot 0 of GLab is left for cases
                 ' 18/19. With nothing selected, SelectedIndex is -1, so GroupOrder(0) is read.
                 gi = _plot.Legend.GroupOrder(GetCheckedListBox4().SelectedIndex + 1)
-                _plot.Legend.GLab(gi).TxT = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
+                _plot.Legend.GroupLabels(gi).TxT = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
 			Case 22, 24
-                _plot.Legend.TLab(0).TxT = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
+                _plot.Legend.TextLabels(0).TxT = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
 			Case 23, 25
                 ' _intArrayA maps the one-based list position to a TLab slot. Slot 0 is written
                 ' directly by 22/24, so the two branches touch different entries unless the
                 ' mapping yields 0.
-                _plot.Legend.TLab(_intArrayA(GetCheckedListBox1().SelectedIndex + 1)).TxT = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
+                _plot.Legend.TextLabels(_intArrayA(GetCheckedListBox1().SelectedIndex + 1)).TxT = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
 			Case 26, 28
-                _plot.Legend.VLab(0).TxT = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
+                _plot.Legend.ValueLabels2(0).TxT = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
 			Case 27, 29
                 ' Same pattern as the TLab branch, through _intArrayC into VLab.
-                _plot.Legend.VLab(_intArrayC(GetCheckedListBox3().SelectedIndex + 1)).TxT = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
+                _plot.Legend.ValueLabels2(_intArrayC(GetCheckedListBox3().SelectedIndex + 1)).TxT = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
 			Case 30, 32
-                _plot.Legend.SLab(0).TxT = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
+                _plot.Legend.SymbolLabels(0).TxT = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
 			Case 31, 33
                 ' This branch indexes SLab by list position plus one directly. The SLab title
                 ' branch (41/42) goes through _intArrayB instead, so the two can reach different
                 ' slots for the same selection.
-                _plot.Legend.SLab(GetCheckedListBox2().SelectedIndex + 1).TxT = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
+                _plot.Legend.SymbolLabels(GetCheckedListBox2().SelectedIndex + 1).TxT = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
 			Case 34
                 _plot.Legend.Label2 = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
 			Case 35, 36
                 ' Uses the same GroupOrder lookup as 20/21, so a selected group's text and title
                 ' always resolve to the same GLab entry.
                 gi = _plot.Legend.GroupOrder(GetCheckedListBox4().SelectedIndex + 1)
-                _plot.Legend.GLab(gi).Title = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
+                _plot.Legend.GroupLabels(gi).Title = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
 			Case 37, 38
-                _plot.Legend.TLab(_intArrayA(GetCheckedListBox1().SelectedIndex + 1)).Title = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
+                _plot.Legend.TextLabels(_intArrayA(GetCheckedListBox1().SelectedIndex + 1)).Title = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
 			Case 39, 40
-                _plot.Legend.VLab(_intArrayC(GetCheckedListBox3().SelectedIndex + 1)).Title = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
+                _plot.Legend.ValueLabels2(_intArrayC(GetCheckedListBox3().SelectedIndex + 1)).Title = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
 			Case 41, 42
                 ' The SLab title goes through _intArrayB, unlike the SLab text in 31/33.
-                _plot.Legend.SLab(_intArrayB(GetCheckedListBox2().SelectedIndex + 1)).Title = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
+                _plot.Legend.SymbolLabels(_intArrayB(GetCheckedListBox2().SelectedIndex + 1)).Title = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
 			Case 43
                 _plot.Legend.Fill = CType(_fill.Clone(), LegendStructures.FillStructure)
 			Case 44

@@ -172,7 +172,7 @@ Partial Class BAPlotFrm
             If _plot.Line(lineIndex).Active = Reporting.PlotPresets.OffOn.On Then
                 count = count + 1
                 _intArrayC(count) = lineIndex
-                If _plot.Legend.VLab(lineIndex).Show = Reporting.PlotPresets.OffOn.Off Then
+                If _plot.Legend.ValueLabels2(lineIndex).Show = Reporting.PlotPresets.OffOn.Off Then
                     isChecked = False
                 Else
                     isChecked = True
@@ -186,12 +186,12 @@ Partial Class BAPlotFrm
         For labelIndex = _plot.NumLines + 1 To _plot.Legend.NumVLab
             count = count + 1
             _intArrayC(count) = labelIndex
-            If _plot.Legend.VLab(labelIndex).Show = Reporting.PlotPresets.OffOn.Off Then
+            If _plot.Legend.ValueLabels2(labelIndex).Show = Reporting.PlotPresets.OffOn.Off Then
                 isChecked = False
             Else
                 isChecked = True
             End If
-            GetCheckedListBox3().Items.Add(_plot.Legend.VLab(labelIndex).RefLineLabel, isChecked)
+            GetCheckedListBox3().Items.Add(_plot.Legend.ValueLabels2(labelIndex).RefLineLabel, isChecked)
         Next labelIndex
 
         ' The first item is selected whatever selectedIndex holds. An empty list keeps no
@@ -235,7 +235,7 @@ Partial Class BAPlotFrm
         For groupIndex = 1 To _plot.Legend.NumGLab
             label = Reporting.StringTable.ReadString(62041) & _plot.Legend.GroupOrder(groupIndex).ToString
             isChecked = True
-            If _plot.Legend.GLab(_plot.Legend.GroupOrder(groupIndex)).Show = Reporting.PlotPresets.OffOn.Off Then isChecked = False
+            If _plot.Legend.GroupLabels(_plot.Legend.GroupOrder(groupIndex)).Show = Reporting.PlotPresets.OffOn.Off Then isChecked = False
             GetCheckedListBox4().Items.Add(label, isChecked)
         Next groupIndex
 
@@ -281,7 +281,7 @@ Partial Class BAPlotFrm
                 _intArrayB(count) = refIndex
                 ' Whether a ref is listed depends on ExtraSymbols.Ref, but its tick comes from
                 ' Legend.SLab.
-                If _plot.Legend.SLab(refIndex).Show = Reporting.PlotPresets.OffOn.Off Then
+                If _plot.Legend.SymbolLabels(refIndex).Show = Reporting.PlotPresets.OffOn.Off Then
                     isChecked = False
                 Else
                     isChecked = True

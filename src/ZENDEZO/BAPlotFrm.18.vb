@@ -44,7 +44,7 @@ Partial Public NotInheritable Class BAPlotFrm
 			' with the legend's label slots.
 			_intArrayA(NumL) = 1
 			' An item is checked when its legend label's Show is nonzero.
-			If _plot.Legend.TLab(_intArrayA(NumL)).Show = 0 Then
+			If _plot.Legend.TextLabels(_intArrayA(NumL)).Show = 0 Then
 				AL = False
 			Else
 				AL = True
@@ -56,7 +56,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		If _plot.ResidLine.Active <> 0 Then
 			NumL = NumL + 1
 			_intArrayA(NumL) = 2
-			If _plot.Legend.TLab(_intArrayA(NumL)).Show = 0 Then
+			If _plot.Legend.TextLabels(_intArrayA(NumL)).Show = 0 Then
 				AL = False
 			Else
 				AL = True
@@ -68,7 +68,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		If _plot.CLInd.Active <> 0 Then
 			NumL = NumL + 1
 			_intArrayA(NumL) = 3
-			If _plot.Legend.TLab(_intArrayA(NumL)).Show = 0 Then
+			If _plot.Legend.TextLabels(_intArrayA(NumL)).Show = 0 Then
 				AL = False
 			Else
 				AL = True
@@ -80,7 +80,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		If _plot.CLMean.Active <> 0 Then
 			NumL = NumL + 1
 			_intArrayA(NumL) = 4
-			If _plot.Legend.TLab(_intArrayA(NumL)).Show = 0 Then
+			If _plot.Legend.TextLabels(_intArrayA(NumL)).Show = 0 Then
 				AL = False
 			Else
 				AL = True
@@ -92,7 +92,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		If _plot.Poly.Active <> 0 Then
 			NumL = NumL + 1
 			_intArrayA(NumL) = 5
-			If _plot.Legend.TLab(_intArrayA(NumL)).Show = 0 Then
+			If _plot.Legend.TextLabels(_intArrayA(NumL)).Show = 0 Then
 				AL = False
 			Else
 				AL = True
@@ -104,7 +104,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		If _plot.Loess.Active <> 0 Then
 			NumL = NumL + 1
 			_intArrayA(NumL) = 6
-			If _plot.Legend.TLab(_intArrayA(NumL)).Show = 0 Then
+			If _plot.Legend.TextLabels(_intArrayA(NumL)).Show = 0 Then
 				AL = False
 			Else
 				AL = True
@@ -116,7 +116,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		If _plot.MedSmooth.Active <> 0 Then
 			NumL = NumL + 1
 			_intArrayA(NumL) = 7
-			If _plot.Legend.TLab(_intArrayA(NumL)).Show = 0 Then
+			If _plot.Legend.TextLabels(_intArrayA(NumL)).Show = 0 Then
 				AL = False
 			Else
 				AL = True
@@ -128,7 +128,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		If _plot.Spline.Active <> 0 Then
 			NumL = NumL + 1
 			_intArrayA(NumL) = 8
-			If _plot.Legend.TLab(_intArrayA(NumL)).Show = 0 Then
+			If _plot.Legend.TextLabels(_intArrayA(NumL)).Show = 0 Then
 				AL = False
 			Else
 				AL = True
@@ -140,7 +140,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		If _plot.ConnLine.Active <> 0 Then
 			NumL = NumL + 1
 			_intArrayA(NumL) = 9
-			If _plot.Legend.TLab(_intArrayA(NumL)).Show = 0 Then
+			If _plot.Legend.TextLabels(_intArrayA(NumL)).Show = 0 Then
 				AL = False
 			Else
 				AL = True
@@ -152,7 +152,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		If _plot.MeanLineVert.Active <> 0 Then
 			NumL = NumL + 1
 			_intArrayA(NumL) = 10
-			If _plot.Legend.TLab(_intArrayA(NumL)).Show = 0 Then
+			If _plot.Legend.TextLabels(_intArrayA(NumL)).Show = 0 Then
 				AL = False
 			Else
 				AL = True
@@ -164,7 +164,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		If _plot.MeanLineHort.Active <> 0 Then
 			NumL = NumL + 1
 			_intArrayA(NumL) = 11
-			If _plot.Legend.TLab(_intArrayA(NumL)).Show = 0 Then
+			If _plot.Legend.TextLabels(_intArrayA(NumL)).Show = 0 Then
 				AL = False
 			Else
 				AL = True
@@ -176,7 +176,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		If _plot.LinRegXY.Active <> 0 Then
 			NumL = NumL + 1
 			_intArrayA(NumL) = 12
-			If _plot.Legend.TLab(_intArrayA(NumL)).Show = 0 Then
+			If _plot.Legend.TextLabels(_intArrayA(NumL)).Show = 0 Then
 				AL = False
 			Else
 				AL = True
@@ -188,7 +188,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		If _plot.OrthReg.Active <> 0 Then
 			NumL = NumL + 1
 			_intArrayA(NumL) = 13
-			If _plot.Legend.TLab(_intArrayA(NumL)).Show = 0 Then
+			If _plot.Legend.TextLabels(_intArrayA(NumL)).Show = 0 Then
 				AL = False
 			Else
 				AL = True
@@ -200,7 +200,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		If _plot.ConBand.Active <> 0 Then
 			NumL = NumL + 1
 			_intArrayA(NumL) = 14
-			If _plot.Legend.TLab(_intArrayA(NumL)).Show = 0 Then
+			If _plot.Legend.TextLabels(_intArrayA(NumL)).Show = 0 Then
 				AL = False
 			Else
 				AL = True
@@ -212,7 +212,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		If _plot.ProbEllipse.Active <> 0 Then
 			NumL = NumL + 1
 			_intArrayA(NumL) = 15
-			If _plot.Legend.TLab(_intArrayA(NumL)).Show = 0 Then
+			If _plot.Legend.TextLabels(_intArrayA(NumL)).Show = 0 Then
 				AL = False
 			Else
 				AL = True
@@ -223,7 +223,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		If _plot.RobRegM.Active <> 0 Then
 			NumL = NumL + 1
 			_intArrayA(NumL) = 16
-			If _plot.Legend.TLab(_intArrayA(NumL)).Show = 0 Then
+			If _plot.Legend.TextLabels(_intArrayA(NumL)).Show = 0 Then
 				AL = False
 			Else
 				AL = True
@@ -234,7 +234,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		If _plot.RobRegQ.Active <> 0 Then
 			NumL = NumL + 1
 			_intArrayA(NumL) = 17
-			If _plot.Legend.TLab(_intArrayA(NumL)).Show = 0 Then
+			If _plot.Legend.TextLabels(_intArrayA(NumL)).Show = 0 Then
 				AL = False
 			Else
 				AL = True
@@ -245,7 +245,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		If _plot.DiffLine.Active <> 0 Then
 			NumL = NumL + 1
 			_intArrayA(NumL) = 18
-			If _plot.Legend.TLab(_intArrayA(NumL)).Show = 0 Then
+			If _plot.Legend.TextLabels(_intArrayA(NumL)).Show = 0 Then
 				AL = False
 			Else
 				AL = True
@@ -256,7 +256,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		If _plot.LowerLine.Active <> 0 Then
 			NumL = NumL + 1
 			_intArrayA(NumL) = 19
-			If _plot.Legend.TLab(_intArrayA(NumL)).Show = 0 Then
+			If _plot.Legend.TextLabels(_intArrayA(NumL)).Show = 0 Then
 				AL = False
 			Else
 				AL = True
@@ -267,7 +267,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		If _plot.UpperLine.Active <> 0 Then
 			NumL = NumL + 1
 			_intArrayA(NumL) = 20
-			If _plot.Legend.TLab(_intArrayA(NumL)).Show = 0 Then
+			If _plot.Legend.TextLabels(_intArrayA(NumL)).Show = 0 Then
 				AL = False
 			Else
 				AL = True
@@ -278,7 +278,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		If _plot.DiffCILine.Active <> 0 Then
 			NumL = NumL + 1
 			_intArrayA(NumL) = 21
-			If _plot.Legend.TLab(_intArrayA(NumL)).Show = 0 Then
+			If _plot.Legend.TextLabels(_intArrayA(NumL)).Show = 0 Then
 				AL = False
 			Else
 				AL = True
@@ -289,7 +289,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		If _plot.LowerCILine.Active <> 0 Then
 			NumL = NumL + 1
 			_intArrayA(NumL) = 22
-			If _plot.Legend.TLab(_intArrayA(NumL)).Show = 0 Then
+			If _plot.Legend.TextLabels(_intArrayA(NumL)).Show = 0 Then
 				AL = False
 			Else
 				AL = True
@@ -300,7 +300,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		If _plot.UpperCILine.Active <> 0 Then
 			NumL = NumL + 1
 			_intArrayA(NumL) = 23
-			If _plot.Legend.TLab(_intArrayA(NumL)).Show = 0 Then
+			If _plot.Legend.TextLabels(_intArrayA(NumL)).Show = 0 Then
 				AL = False
 			Else
 				AL = True
@@ -354,7 +354,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		' The symbol label count follows the number of extra symbols. ReDim Preserve keeps
 		' existing labels, and slots above the new upper bound are dropped when it shrinks.
 		_plot.Legend.NumSLab = _plot.ExtraSymbols.NumRefs
-		ReDim Preserve _plot.Legend.SLab(_plot.ExtraSymbols.NumRefs)
+		ReDim Preserve _plot.Legend.SymbolLabels(_plot.ExtraSymbols.NumRefs)
 
 		FillRefList(I)
 
@@ -412,19 +412,19 @@ Partial Public NotInheritable Class BAPlotFrm
 		Dim Temp(NumOld) As LegendStructures.LegendGroupType
 
 		For I = 0 To _plot.Legend.NumVLab
-			Temp(I) = _plot.Legend.VLab(I).Clone
+			Temp(I) = _plot.Legend.ValueLabels2(I).Clone
 		Next
 
 		' One label per standard line plus one per extra line. For example, 23 lines and 2 extra
 		' lines give 25.
 		_plot.Legend.NumVLab = _plot.NumLines + _plot.NumExtraLines
 
-		ReDim _plot.Legend.VLab(_plot.Legend.NumVLab)
+		ReDim _plot.Legend.ValueLabels2(_plot.Legend.NumVLab)
 
 		' Standard line labels are copied by position, so the old array has to reach at least
 		' NumLines.
 		For J = 0 To _plot.NumLines
-			_plot.Legend.VLab(J) = Temp(J).Clone
+			_plot.Legend.ValueLabels2(J) = Temp(J).Clone
 		Next
 
 		L = _plot.NumLines
@@ -444,9 +444,9 @@ Partial Public NotInheritable Class BAPlotFrm
 			' L always advances, so extra line J lands in slot NumLines + J.
 			L = L + 1
 			If L1 > 0 Then
-				_plot.Legend.VLab(L) = Temp(L1).Clone
+				_plot.Legend.ValueLabels2(L) = Temp(L1).Clone
 			Else
-				With _plot.Legend.VLab(L)
+				With _plot.Legend.ValueLabels2(L)
 
 					.TxT.TLab(1) = Lab1
 					.TxT.FontType = 1

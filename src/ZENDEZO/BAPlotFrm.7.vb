@@ -15,7 +15,7 @@ Partial Public NotInheritable Class BAPlotFrm
             Case get_ComboBox4().Name 'Legend labels
                 ' List positions are zero-based and _intArrayA is read at position plus one. With
                 ' nothing selected, SelectedIndex is -1 and element 0 is read.
-                _plot.Legend.TLab(_intArrayA(GetCheckedListBox1().SelectedIndex + 1)).TxT.Text = get_ComboBox4().Text
+                _plot.Legend.TextLabels(_intArrayA(GetCheckedListBox1().SelectedIndex + 1)).TxT.Text = get_ComboBox4().Text
             Case GetComboBox17().Name 'Xaxis label
                 _plot.Axis(0).Label.Text = GetComboBox17().Text
             Case GetComboBoxNC1().Name 'Y axis label
@@ -129,10 +129,10 @@ Partial Public NotInheritable Class BAPlotFrm
             Case GetCheckedListBox4().Name 'Legend groups
                 If e.NewValue = CheckState.Unchecked Then
                     ' GroupOrder maps the one-based list position to the group label index.
-                    _plot.Legend.GLab(_plot.Legend.GroupOrder(e.Index + 1)).Show = 0
+                    _plot.Legend.GroupLabels(_plot.Legend.GroupOrder(e.Index + 1)).Show = 0
                     get_Panel17().Enabled = False
                 Else
-                    _plot.Legend.GLab(_plot.Legend.GroupOrder(e.Index + 1)).Show = 1
+                    _plot.Legend.GroupLabels(_plot.Legend.GroupOrder(e.Index + 1)).Show = 1
                     get_Panel17().Enabled = True
                 End If
                 StartBackgroundRender()
@@ -142,11 +142,11 @@ Partial Public NotInheritable Class BAPlotFrm
                 ' changes nothing and starts no render.
                 If tIndex <= _plot.Legend.NumTLab And tIndex > 0 Then
                     If e.NewValue = CheckState.Unchecked Then
-                        _plot.Legend.TLab(tIndex).Show = 0
+                        _plot.Legend.TextLabels(tIndex).Show = 0
                         get_Panel16().Enabled = False
                         GetPanel72().Enabled = False
                     Else
-                        _plot.Legend.TLab(tIndex).Show = 1
+                        _plot.Legend.TextLabels(tIndex).Show = 1
                         ' Legend label 2 keeps its panels enabled whenever it is shown. Other
                         ' labels enable them only when groups are not combined.
                         If tIndex <> 2 Then
@@ -163,10 +163,10 @@ Partial Public NotInheritable Class BAPlotFrm
                 vIndex = _intArrayC(e.Index + 1)
                 If vIndex <= _plot.Legend.NumVLab And vIndex > 0 Then
                     If e.NewValue = CheckState.Unchecked Then
-                        _plot.Legend.VLab(vIndex).Show = 0
+                        _plot.Legend.ValueLabels2(vIndex).Show = 0
                         GetPanel32().Enabled = False
                     Else
-                        _plot.Legend.VLab(vIndex).Show = 1
+                        _plot.Legend.ValueLabels2(vIndex).Show = 1
                         GetPanel32().Enabled = True
                     End If
                     StartBackgroundRender()
@@ -175,10 +175,10 @@ Partial Public NotInheritable Class BAPlotFrm
                 sIndex = _intArrayB(e.Index + 1)
                 If sIndex <= _plot.Legend.NumSLab And sIndex > 0 Then
                     If e.NewValue = CheckState.Unchecked Then
-                        _plot.Legend.SLab(sIndex).Show = 0
+                        _plot.Legend.SymbolLabels(sIndex).Show = 0
                         GetPanel114().Enabled = False
                     Else
-                        _plot.Legend.SLab(sIndex).Show = 1
+                        _plot.Legend.SymbolLabels(sIndex).Show = 1
                         GetPanel114().Enabled = True
                     End If
                     StartBackgroundRender()

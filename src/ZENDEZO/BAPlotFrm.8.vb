@@ -43,24 +43,24 @@ Partial Public NotInheritable Class BAPlotFrm
                         ' The group list shows groups in GroupOrder, so the list position is
                         ' mapped to the GLab index.
                         iGLab = _plot.Legend.GroupOrder(GetCheckedListBox4().SelectedIndex + 1)
-                        _plot.Legend.GLab(iGLab).TxT.Text = GetTextBox10().Text
+                        _plot.Legend.GroupLabels(iGLab).TxT.Text = GetTextBox10().Text
                     Case GetTextBox14().Name
                         ' _intArrayA maps list positions to TLab entries; _intArrayB and
                         ' _intArrayC do the same for SLab and VLab.
-                        _plot.Legend.TLab(_intArrayA(GetCheckedListBox1().SelectedIndex + 1)).CombiningText = GetTextBox14().Text
+                        _plot.Legend.TextLabels(_intArrayA(GetCheckedListBox1().SelectedIndex + 1)).CombiningText = GetTextBox14().Text
                     Case GetTextBox12().Name
-                        _plot.Legend.VLab(_intArrayC(GetCheckedListBox3().SelectedIndex + 1)).TxT.Text = GetTextBox12().Text
+                        _plot.Legend.ValueLabels2(_intArrayC(GetCheckedListBox3().SelectedIndex + 1)).TxT.Text = GetTextBox12().Text
                     Case GetTextBox2().Name
-                        _plot.Legend.SLab(_intArrayB(GetCheckedListBox2().SelectedIndex + 1)).TxT.Text = GetTextBox2().Text
+                        _plot.Legend.SymbolLabels(_intArrayB(GetCheckedListBox2().SelectedIndex + 1)).TxT.Text = GetTextBox2().Text
                     Case GetTextBox15().Name
                         iGLab2 = _plot.Legend.GroupOrder(GetCheckedListBox4().SelectedIndex + 1)
-                        _plot.Legend.GLab(iGLab2).Title.Text = GetTextBox15().Text
+                        _plot.Legend.GroupLabels(iGLab2).Title.Text = GetTextBox15().Text
                     Case GetTextBox22().Name
-                        _plot.Legend.TLab(_intArrayA(GetCheckedListBox1().SelectedIndex + 1)).Title.Text = GetTextBox22().Text
+                        _plot.Legend.TextLabels(_intArrayA(GetCheckedListBox1().SelectedIndex + 1)).Title.Text = GetTextBox22().Text
                     Case GetTextBox32().Name
-                        _plot.Legend.VLab(_intArrayC(GetCheckedListBox3().SelectedIndex + 1)).Title.Text = GetTextBox32().Text
+                        _plot.Legend.ValueLabels2(_intArrayC(GetCheckedListBox3().SelectedIndex + 1)).Title.Text = GetTextBox32().Text
                     Case GetTextBox1().Name
-                        _plot.Legend.SLab(_intArrayB(GetCheckedListBox2().SelectedIndex + 1)).Title.Text = GetTextBox1().Text
+                        _plot.Legend.SymbolLabels(_intArrayB(GetCheckedListBox2().SelectedIndex + 1)).Title.Text = GetTextBox1().Text
                     Case Else
                         ' Any other text box refills the group list for the selected group.
                         iIndex = _plot.Legend.GroupOrder(GetCheckedListBox4().SelectedIndex + 1)

@@ -96,46 +96,46 @@ Partial Public NotInheritable Class BAPlotFrm
                 _plot.Legend.ShiftH = Convert.ToInt32(GetSpinBoxFourth().Value)
             ElseIf Items = GetSpinBox12().Name Then
                 ' Index 0 gets its own box. Per-item entries are reached through _intArrayB below.
-                _plot.Legend.SLab(0).SymbolSize = Convert.ToInt32(GetSpinBox12().Value)
+                _plot.Legend.SymbolLabels(0).SymbolSize = Convert.ToInt32(GetSpinBox12().Value)
             ElseIf Items = GetSpinBox11().Name Then
                 ' _intArrayB maps the list position, shifted by one, to the SLab index, so list
                 ' order need not match SLab order.
-                _plot.Legend.SLab(_intArrayB(GetCheckedListBox2().SelectedIndex + 1)).SymbolSize = Convert.ToInt32(GetSpinBox11().Value)
+                _plot.Legend.SymbolLabels(_intArrayB(GetCheckedListBox2().SelectedIndex + 1)).SymbolSize = Convert.ToInt32(GetSpinBox11().Value)
             ElseIf Items = get_SpinBox1().Name Then
-                _plot.Legend.GLab(0).SymbolSize = Convert.ToInt32(get_SpinBox1().Value)
+                _plot.Legend.GroupLabels(0).SymbolSize = Convert.ToInt32(get_SpinBox1().Value)
             ElseIf Items = get_MarginSpinBox().Name Then
                 Dim g As Integer
                 ' GroupOrder maps the displayed group position to its GLab index.
                 g = _plot.Legend.GroupOrder(GetCheckedListBox4().SelectedIndex + 1)
-                _plot.Legend.GLab(g).SymbolSize = Convert.ToInt32(get_MarginSpinBox().Value)
+                _plot.Legend.GroupLabels(g).SymbolSize = Convert.ToInt32(get_MarginSpinBox().Value)
             ElseIf Items = GetSpinBox1().Name Then
                 Dim i As Integer
                 i = _plot.Legend.GroupOrder(GetCheckedListBox4().SelectedIndex + 1)
-                _plot.Legend.GLab(i).VerticalSpace = Convert.ToInt32(GetSpinBox1().Value)
+                _plot.Legend.GroupLabels(i).VerticalSpace = Convert.ToInt32(GetSpinBox1().Value)
             ElseIf Items = GetSpinBox23().Name Then
                 ' _intArrayA and _intArrayC map list positions for TLab and VLab in the same way
                 ' as _intArrayB does for SLab.
-                _plot.Legend.TLab(_intArrayA(GetCheckedListBox1().SelectedIndex + 1)).VerticalSpace = Convert.ToInt32(GetSpinBox23().Value)
+                _plot.Legend.TextLabels(_intArrayA(GetCheckedListBox1().SelectedIndex + 1)).VerticalSpace = Convert.ToInt32(GetSpinBox23().Value)
             ElseIf Items = GetSpinBox34().Name Then
-                _plot.Legend.VLab(_intArrayC(GetCheckedListBox3().SelectedIndex + 1)).VerticalSpace = Convert.ToInt32(GetSpinBox34().Value)
+                _plot.Legend.ValueLabels2(_intArrayC(GetCheckedListBox3().SelectedIndex + 1)).VerticalSpace = Convert.ToInt32(GetSpinBox34().Value)
             ElseIf Items = GetSpinBox43().Name Then
-                _plot.Legend.SLab(_intArrayB(GetCheckedListBox2().SelectedIndex + 1)).VerticalSpace = Convert.ToInt32(GetSpinBox43().Value)
+                _plot.Legend.SymbolLabels(_intArrayB(GetCheckedListBox2().SelectedIndex + 1)).VerticalSpace = Convert.ToInt32(GetSpinBox43().Value)
             ElseIf Items = get_SpinBox5().Name Then
-                _plot.Legend.TLab(0).Width = Convert.ToInt32(get_SpinBox5().Value)
+                _plot.Legend.TextLabels(0).Width = Convert.ToInt32(get_SpinBox5().Value)
             ElseIf Items = get_SpinBox2().Name Then
-                _plot.Legend.TLab(_intArrayA(GetCheckedListBox1().SelectedIndex + 1)).Width = Convert.ToInt32(get_SpinBox2().Value)
+                _plot.Legend.TextLabels(_intArrayA(GetCheckedListBox1().SelectedIndex + 1)).Width = Convert.ToInt32(get_SpinBox2().Value)
             ElseIf Items = get_SpinBox4().Name Then
-                _plot.Legend.TLab(0).Length = Convert.ToInt32(get_SpinBox4().Value)
+                _plot.Legend.TextLabels(0).Length = Convert.ToInt32(get_SpinBox4().Value)
             ElseIf Items = get_SpinBox3().Name Then
-                _plot.Legend.TLab(_intArrayA(GetCheckedListBox1().SelectedIndex + 1)).Length = Convert.ToInt32(get_SpinBox3().Value)
+                _plot.Legend.TextLabels(_intArrayA(GetCheckedListBox1().SelectedIndex + 1)).Length = Convert.ToInt32(get_SpinBox3().Value)
             ElseIf Items = GetSpinBox32().Name Then
-                _plot.Legend.VLab(0).Width = Convert.ToInt32(GetSpinBox32().Value)
+                _plot.Legend.ValueLabels2(0).Width = Convert.ToInt32(GetSpinBox32().Value)
             ElseIf Items = GetSpinBox2().Name Then
-                _plot.Legend.VLab(_intArrayC(GetCheckedListBox3().SelectedIndex + 1)).Width = Convert.ToInt32(GetSpinBox2().Value)
+                _plot.Legend.ValueLabels2(_intArrayC(GetCheckedListBox3().SelectedIndex + 1)).Width = Convert.ToInt32(GetSpinBox2().Value)
             ElseIf Items = GetSpinBox42().Name Then
-                _plot.Legend.VLab(0).Length = Convert.ToInt32(GetSpinBox42().Value)
+                _plot.Legend.ValueLabels2(0).Length = Convert.ToInt32(GetSpinBox42().Value)
             ElseIf Items = GetSpinBox15().Name Then
-                _plot.Legend.VLab(_intArrayC(GetCheckedListBox3().SelectedIndex + 1)).Length = Convert.ToInt32(GetSpinBox15().Value)
+                _plot.Legend.ValueLabels2(_intArrayC(GetCheckedListBox3().SelectedIndex + 1)).Length = Convert.ToInt32(GetSpinBox15().Value)
             ElseIf Items = GetSpinBoxNC1().Name Then
                 ' The NC boxes do not map to Margin in order: NC4 sets 0, NC3 sets 1, NC1 sets 2
                 ' and NC2 sets 3.

@@ -225,7 +225,7 @@ Partial Public NotInheritable Class BarChart3DFrm
         ' Needs a selected row, because GetItemChecked throws on the -1 that SelectedIndex gives
         ' when nothing is selected.
         isChecked = GetListBoxGroupLegend().GetItemChecked(GetListBoxGroupLegend().SelectedIndex)
-        With Chart.Legend.GLab(ii)
+        With Chart.Legend.GroupLabels(ii)
             If isChecked = False Then
                 .Show = Enums._ShowType.Hide
                 ' Panel NC92 is enabled only while the group label is shown.

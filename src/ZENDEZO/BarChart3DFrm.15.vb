@@ -249,7 +249,7 @@ Partial Public NotInheritable Class BarChart3DFrm
             LName = ListNo & Chart.Legend.GroupOrder(I).ToString
             CheckState = True
             ' A group is checked unless its Show is No.
-            If Chart.Legend.GLab(Chart.Legend.GroupOrder(I)).Show = Enums._YesNoType.No Then CheckState = False
+            If Chart.Legend.GroupLabels(Chart.Legend.GroupOrder(I)).Show = Enums._YesNoType.No Then CheckState = False
             GetListBoxGroupLegend().Items.Add(LName, CheckState)
         Next I
         ' With no groups nothing is selected. Otherwise LSelI must be a valid 0-based index into

@@ -240,10 +240,10 @@ Partial Public NotInheritable Class BarChart3DFrm
 				' lookup reads GroupOrder(0). GO then picks the GLab entry whose flag this box
 				' drives.
 				GO = Chart.Legend.GroupOrder(ListBoxGroupLegend.SelectedIndex + 1)
-				PlotRenderer3.ToggleControlAndFlag(CheckGLabelCustomLabel, TextBoxGLabelText, Chart.Legend.GLab(GO).CustomLabel)
+				PlotRenderer3.ToggleControlAndFlag(CheckGLabelCustomLabel, TextBoxGLabelText, Chart.Legend.GroupLabels(GO).CustomLabel)
 			Case CheckGLabelCustomFont.Name
 				GO = Chart.Legend.GroupOrder(ListBoxGroupLegend.SelectedIndex + 1)
-				PlotRenderer3.ToggleControlAndFlag(CheckGLabelCustomFont, BtnGLabelFontI, Chart.Legend.GLab(GO).CustomFont)
+				PlotRenderer3.ToggleControlAndFlag(CheckGLabelCustomFont, BtnGLabelFontI, Chart.Legend.GroupLabels(GO).CustomFont)
 			Case CheckBoxNC5.Name
 				' Title1 and Title2 slots 2 and 3 each have their own box; other title slots are
 				' not toggled here.

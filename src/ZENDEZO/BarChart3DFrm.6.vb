@@ -212,7 +212,7 @@ Partial Public NotInheritable Class BarChart3DFrm
             Case GetBtnGLabelFont().Name
                 ActiveTopicId = 19
                 r = GetBtnGLabelFont()
-                AxisHelper.TextLineFormUsed(r, Chart.Legend.GLab(0).TxT, StringTable.ReadString(49581), FormType)
+                AxisHelper.TextLineFormUsed(r, Chart.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), FormType)
                 SetBtnGLabelFont(CType(r, ButtonNC))
 
             Case GetBtnGLabelFontI().Name
@@ -222,7 +222,7 @@ Partial Public NotInheritable Class BarChart3DFrm
                 ' goes into the dialog caption.
                 i = Chart.Legend.GroupOrder(GetListBoxGroupLegend().SelectedIndex + 1)
                 r = GetBtnGLabelFontI()
-                AxisHelper.TextLineFormUsed(r, Chart.Legend.GLab(i).TxT, StringTable.ReadString(49713) & i.ToString() & StringTable.ReadString(49767), FormType)
+                AxisHelper.TextLineFormUsed(r, Chart.Legend.GroupLabels(i).TxT, StringTable.ReadString(49713) & i.ToString() & StringTable.ReadString(49767), FormType)
                 SetBtnGLabelFontI(CType(r, ButtonNC))
 
             Case GetFontButton().Name

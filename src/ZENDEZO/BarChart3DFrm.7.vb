@@ -118,10 +118,10 @@ Partial Public NotInheritable Class BarChart3DFrm
                 If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
                     ' NewValue is used because the item's checked state has not changed yet when
                     ' ItemCheck fires.
-                    .GLab(i).Show = 0
+                    .GroupLabels(i).Show = 0
                     GetPanelNC92().Enabled = False
                 Else
-                    .GLab(i).Show = 1
+                    .GroupLabels(i).Show = 1
                     GetPanelNC92().Enabled = True
                 End If
             End With
@@ -147,7 +147,7 @@ Partial Public NotInheritable Class BarChart3DFrm
                         ' The label text goes to whichever group the legend list has selected, not
                         ' to a fixed group.
                         i = Chart.Legend.GroupOrder(GetListBoxGroupLegend().SelectedIndex + 1)
-                        Chart.Legend.GLab(i).TxT.Text = GetTextBoxGLabelText().Text
+                        Chart.Legend.GroupLabels(i).TxT.Text = GetTextBoxGLabelText().Text
                     Else
                         Dim i As Integer
                         i = Chart.Legend.GroupOrder(GetListBoxGroupLegend().SelectedIndex + 1)

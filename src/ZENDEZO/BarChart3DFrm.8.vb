@@ -50,7 +50,7 @@ If _eventsWired Then
 			Chart.Legend.Margin(2) = Convert.ToInt32(GetSpinBox63().Value)
 
 		Case GetSpinGLabelSymbolSize().Name
-			With Chart.Legend.GLab(0)
+			With Chart.Legend.GroupLabels(0)
 				.SymbolSize = Convert.ToInt32(GetSpinGLabelSymbolSize().Value)
 			End With
 

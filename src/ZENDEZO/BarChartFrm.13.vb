@@ -14,7 +14,7 @@ Partial Public NotInheritable Class BarChartFrm
         Lab = Chart.Legend.GroupOrder(GetCheckedListBox094().SelectedIndex + 1)
 
         tempActive = GetCheckedListBox094().GetItemChecked(GetCheckedListBox094().SelectedIndex)
-        With Chart.Legend.GLab(Lab)
+        With Chart.Legend.GroupLabels(Lab)
             ' The check box writes Show as 0 or 1, and the settings panel is enabled only for
             ' shown groups. The stored fields are then copied into the panel, so it always
             ' reflects the selected group.
@@ -130,7 +130,7 @@ Partial Public NotInheritable Class BarChartFrm
         If Lab2 > Chart.Legend.NumVLab Or Lab2 <= 0 Then
             Exit Sub
         End If
-        With Chart.Legend.VLab(Lab2)
+        With Chart.Legend.ValueLabels2(Lab2)
             If Not tempActive Then
                 .Show = 0
                 GetPanelNC7().Enabled = False
@@ -191,7 +191,7 @@ Partial Public NotInheritable Class BarChartFrm
         If Lab2 > Chart.Legend.NumSLab Or Lab2 <= 0 Then
             Exit Sub
         End If
-        With Chart.Legend.SLab(Lab2)
+        With Chart.Legend.SymbolLabels(Lab2)
             If Not tempActive Then
                 .Show = 0
                 GetPanelNC10().Enabled = False

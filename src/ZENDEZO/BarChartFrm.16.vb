@@ -225,7 +225,7 @@ Partial Public NotInheritable Class BarChartFrm
 			If Chart.Line(ii).Active = 1s Then
 				i += 1
 				_vLabIndexes(i) = ii
-				If Chart.Legend.VLab(ii).Show = 0s Then
+				If Chart.Legend.ValueLabels2(ii).Show = 0s Then
 					legOn = False
 				Else
 					legOn = True
@@ -238,12 +238,12 @@ Partial Public NotInheritable Class BarChartFrm
 		For jj As Integer = Chart.NumLines + 1 To Chart.Legend.NumVLab
 			i += 1
 			_vLabIndexes(i) = jj
-			If Chart.Legend.VLab(jj).Show = 0s Then
+			If Chart.Legend.ValueLabels2(jj).Show = 0s Then
 				legOn = False
 			Else
 				legOn = True
 			End If
-			legStr = Chart.Legend.VLab(jj).RefLineLabel
+			legStr = Chart.Legend.ValueLabels2(jj).RefLineLabel
 
 			Dim BCT = GetCheckedListBox092().Items.Add(legStr, legOn)
 		Next jj
@@ -279,7 +279,7 @@ Partial Public NotInheritable Class BarChartFrm
 		For jj As Integer = 1 To Chart.Legend.NumGLab
 			combo = fillStr & Chart.Legend.GroupOrder(jj).ToString
 			groupLab = True
-			If Chart.Legend.GLab(Chart.Legend.GroupOrder(jj)).Show = 0s Then
+			If Chart.Legend.GroupLabels(Chart.Legend.GroupOrder(jj)).Show = 0s Then
 				groupLab = False
 			End If
 			Dim BCT = GetCheckedListBox094().Items.Add(combo, groupLab)
@@ -313,7 +313,7 @@ Partial Public NotInheritable Class BarChartFrm
 			If Chart.ExtraSymbols.Ref(jj).Active <> 0s Then
 				symbCount += 1
 				_indexMapC(symbCount) = jj
-				If Chart.Legend.SLab(jj).Show = 0s Then
+				If Chart.Legend.SymbolLabels(jj).Show = 0s Then
 					extraRefOn = False
 				Else
 					extraRefOn = True

@@ -202,7 +202,7 @@ Partial Public NotInheritable Class BarChartFrm
   GetPanelNC10().Enabled = False
   Chart.Legend.NumSLab = Chart.ExtraSymbols.NumRefs
   ' Resizes to NumRefs + 1 slots and keeps the existing labels.
-  ReDim Preserve Chart.Legend.SLab(Chart.ExtraSymbols.NumRefs)
+  ReDim Preserve Chart.Legend.SymbolLabels(Chart.ExtraSymbols.NumRefs)
   FillSymbolList(sm)
  End Sub
  ''' <summary>

@@ -43,13 +43,13 @@ Partial Public NotInheritable Class BarChartFrm
 		' OldNumVLab.
 		ReDim OldLabels(OldNumVLab) 'to store data
 		For Ndx0 As Integer = 0 To Chart.Legend.NumVLab
-			OldLabels(Ndx0) = CType((Chart.Legend.VLab(Ndx0)).Clone(), LegendStructures.LegendGroupType)
+			OldLabels(Ndx0) = CType((Chart.Legend.ValueLabels2(Ndx0)).Clone(), LegendStructures.LegendGroupType)
 		Next Ndx0
 		Chart.Legend.NumVLab = Chart.NumLines + Chart.NumExtraLines
-		ReDim Chart.Legend.VLab(Chart.Legend.NumVLab)
+		ReDim Chart.Legend.ValueLabels2(Chart.Legend.NumVLab)
 		' Fixed lines are copied by position, so the old array must reach at least index NumLines.
 		For Ndx1 = 0 To Chart.NumLines
-			Chart.Legend.VLab(Ndx1) = CType((OldLabels(Ndx1)).Clone(), LegendStructures.LegendGroupType)
+			Chart.Legend.ValueLabels2(Ndx1) = CType((OldLabels(Ndx1)).Clone(), LegendStructures.LegendGroupType)
 		Next
 		Ndx1 = Chart.NumLines
 		For Ndx2 = 1 To Chart.NumExtraLines
@@ -66,9 +66,9 @@ Partial Public NotInheritable Class BarChartFrm
 			' A reused label keeps the user's earlier custom settings for that reference line;
 			' otherwise defaults are written.
 			If NewNdx > 0 Then
-				Chart.Legend.VLab(Ndx1) = CType((OldLabels(NewNdx)).Clone(), LegendStructures.LegendGroupType)
+				Chart.Legend.ValueLabels2(Ndx1) = CType((OldLabels(NewNdx)).Clone(), LegendStructures.LegendGroupType)
 			Else
-				With Chart.Legend.VLab(Ndx1)
+				With Chart.Legend.ValueLabels2(Ndx1)
 					.TxT.SetItem(1, NewLabel)
 					.TxT.SetCount(1)
 					.Title.SetItem(1, StringTable.ReadString(50523))

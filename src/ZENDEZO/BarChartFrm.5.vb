@@ -96,41 +96,41 @@ Partial Public NotInheritable Class BarChartFrm
             ' The list boxes are zero-based and GroupOrder, _vLabIndexes and _indexMapC are
             ' indexed from 1, hence the +1. For example, the third list entry (SelectedIndex 2)
             ' reads entry 3. With nothing selected, SelectedIndex is -1, so entry 0 is read.
-            Case CheckBox066.Name : LP = Chart.Legend.GroupOrder(CheckedListBox094.SelectedIndex + 1) : PlotRenderer3.SetFlagFromCheckBox(CheckBox066, Chart.Legend.GLab(LP).NewColumn)
+            Case CheckBox066.Name : LP = Chart.Legend.GroupOrder(CheckedListBox094.SelectedIndex + 1) : PlotRenderer3.SetFlagFromCheckBox(CheckBox066, Chart.Legend.GroupLabels(LP).NewColumn)
             ' The selected VLab is found through _vLabIndexes, not directly by list position.
-            Case CheckBoxNC5.Name : LP = _vLabIndexes(CheckedListBox092.SelectedIndex + 1) : PlotRenderer3.SetFlagFromCheckBox(CheckBoxNC5, Chart.Legend.VLab(LP).NewColumn)
+            Case CheckBoxNC5.Name : LP = _vLabIndexes(CheckedListBox092.SelectedIndex + 1) : PlotRenderer3.SetFlagFromCheckBox(CheckBoxNC5, Chart.Legend.ValueLabels2(LP).NewColumn)
             ' The selected SLab is found through _indexMapC, not directly by list position.
-            Case CheckBoxControl10.Name : LP = _indexMapC(CheckedListControl28.SelectedIndex + 1) : PlotRenderer3.SetFlagFromCheckBox(CheckBoxControl10, Chart.Legend.SLab(LP).NewColumn)
+            Case CheckBoxControl10.Name : LP = _indexMapC(CheckedListControl28.SelectedIndex + 1) : PlotRenderer3.SetFlagFromCheckBox(CheckBoxControl10, Chart.Legend.SymbolLabels(LP).NewColumn)
 
-            Case CheckBox086.Name : GrpPos = Chart.Legend.GroupOrder(CheckedListBox094.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBox086, SpinBox084, Chart.Legend.GLab(GrpPos).ShowVertSpace)
-            Case CheckBoxNC4.Name : SubPos = _vLabIndexes(CheckedListBox092.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBoxNC4, SpinBoxNC1, Chart.Legend.VLab(SubPos).ShowVertSpace)
-            Case CheckBoxControl8.Name : LP = _indexMapC(CheckedListControl28.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBoxControl8, SpinBoxNC4, Chart.Legend.SLab(LP).ShowVertSpace)
+            Case CheckBox086.Name : GrpPos = Chart.Legend.GroupOrder(CheckedListBox094.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBox086, SpinBox084, Chart.Legend.GroupLabels(GrpPos).ShowVertSpace)
+            Case CheckBoxNC4.Name : SubPos = _vLabIndexes(CheckedListBox092.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBoxNC4, SpinBoxNC1, Chart.Legend.ValueLabels2(SubPos).ShowVertSpace)
+            Case CheckBoxControl8.Name : LP = _indexMapC(CheckedListControl28.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBoxControl8, SpinBoxNC4, Chart.Legend.SymbolLabels(LP).ShowVertSpace)
 
 
             ' The custom title setting belongs to the legend entry selected in the matching list
             ' box, not to the whole legend. Selecting a different entry changes which entry this
             ' box affects.
-            Case GroupTitleCheckBox.Name : TitlePos = Chart.Legend.GroupOrder(CheckedListBox094.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(GroupTitleCheckBox, Panel106, Chart.Legend.GLab(TitlePos).CustomTitle)
-            Case CheckBoxNC3.Name : xPos = _vLabIndexes(CheckedListBox092.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBoxNC3, PanelNC8, Chart.Legend.VLab(xPos).CustomTitle)
-            Case CheckBoxControl6.Name : yPos = _indexMapC(CheckedListControl28.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBoxControl6, PanelNC11, Chart.Legend.SLab(yPos).CustomTitle)
+            Case GroupTitleCheckBox.Name : TitlePos = Chart.Legend.GroupOrder(CheckedListBox094.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(GroupTitleCheckBox, Panel106, Chart.Legend.GroupLabels(TitlePos).CustomTitle)
+            Case CheckBoxNC3.Name : xPos = _vLabIndexes(CheckedListBox092.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBoxNC3, PanelNC8, Chart.Legend.ValueLabels2(xPos).CustomTitle)
+            Case CheckBoxControl6.Name : yPos = _indexMapC(CheckedListControl28.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBoxControl6, PanelNC11, Chart.Legend.SymbolLabels(yPos).CustomTitle)
 
             ' One box enables or disables two panels together and stores a single ShowGroups flag.
             Case CheckBox036.Name : PlotRenderer3.SetDualControlsEnabled(CheckBox036, Panel038, Panel104, Chart.Legend.ShowGroups)
 
-            Case CheckBox23.Name : Button = Chart.Legend.GroupOrder(CheckedListBox094.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBox23, Button15, Chart.Legend.GLab(Button).CustomFont)
-            Case CheckBox1.Name : LP = Chart.Legend.GroupOrder(CheckedListBox094.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBox1, TextBox10, Chart.Legend.GLab(LP).CustomLabel)
-            Case CheckBox32.Name : LP = Chart.Legend.GroupOrder(CheckedListBox094.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBox32, Button6, Chart.Legend.GLab(LP).CustomLayout)
-            Case CheckBox032.Name : LP = Chart.Legend.GroupOrder(CheckedListBox094.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBox032, Panel0342, Chart.Legend.GLab(LP).CustomSize)
+            Case CheckBox23.Name : Button = Chart.Legend.GroupOrder(CheckedListBox094.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBox23, Button15, Chart.Legend.GroupLabels(Button).CustomFont)
+            Case CheckBox1.Name : LP = Chart.Legend.GroupOrder(CheckedListBox094.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBox1, TextBox10, Chart.Legend.GroupLabels(LP).CustomLabel)
+            Case CheckBox32.Name : LP = Chart.Legend.GroupOrder(CheckedListBox094.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBox32, Button6, Chart.Legend.GroupLabels(LP).CustomLayout)
+            Case CheckBox032.Name : LP = Chart.Legend.GroupOrder(CheckedListBox094.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBox032, Panel0342, Chart.Legend.GroupLabels(LP).CustomSize)
 
 
-            Case CheckBoxNC9.Name : LP = _vLabIndexes(CheckedListBox092.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBoxNC9, ButtonNC11, Chart.Legend.VLab(LP).CustomFont)
-            Case CheckBoxNC8.Name : LP = _vLabIndexes(CheckedListBox092.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBoxNC8, ButtonNC10, Chart.Legend.VLab(LP).CustomLayout)
-            Case CheckBoxNC7.Name : LP = _vLabIndexes(CheckedListBox092.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBoxNC7, SpinBoxNC3, Chart.Legend.VLab(LP).CustomWidth)
-            Case CheckBoxNC6.Name : LP = _vLabIndexes(CheckedListBox092.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBoxNC6, SpinBoxNC2, Chart.Legend.VLab(LP).CustomLength)
+            Case CheckBoxNC9.Name : LP = _vLabIndexes(CheckedListBox092.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBoxNC9, ButtonNC11, Chart.Legend.ValueLabels2(LP).CustomFont)
+            Case CheckBoxNC8.Name : LP = _vLabIndexes(CheckedListBox092.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBoxNC8, ButtonNC10, Chart.Legend.ValueLabels2(LP).CustomLayout)
+            Case CheckBoxNC7.Name : LP = _vLabIndexes(CheckedListBox092.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBoxNC7, SpinBoxNC3, Chart.Legend.ValueLabels2(LP).CustomWidth)
+            Case CheckBoxNC6.Name : LP = _vLabIndexes(CheckedListBox092.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBoxNC6, SpinBoxNC2, Chart.Legend.ValueLabels2(LP).CustomLength)
 
-            Case CheckBoxControl26.Name : LP = _indexMapC(CheckedListControl28.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBoxControl26, ButtonNC15, Chart.Legend.SLab(LP).CustomFont)
-            Case CheckBoxControl24.Name : LP = _indexMapC(CheckedListControl28.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBoxControl24, ButtonNC14, Chart.Legend.SLab(LP).CustomLayout)
-            Case CheckBoxControl18.Name : LP = _indexMapC(CheckedListControl28.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBoxControl18, PanelControl12, Chart.Legend.SLab(LP).CustomSize)
+            Case CheckBoxControl26.Name : LP = _indexMapC(CheckedListControl28.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBoxControl26, ButtonNC15, Chart.Legend.SymbolLabels(LP).CustomFont)
+            Case CheckBoxControl24.Name : LP = _indexMapC(CheckedListControl28.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBoxControl24, ButtonNC14, Chart.Legend.SymbolLabels(LP).CustomLayout)
+            Case CheckBoxControl18.Name : LP = _indexMapC(CheckedListControl28.SelectedIndex + 1) : PlotRenderer3.ToggleControlAndFlag(CheckBoxControl18, PanelControl12, Chart.Legend.SymbolLabels(LP).CustomSize)
 
             ' Title1 and Title2 are indexed 0 to 3, and here the indexes do not follow the order
             ' of the check boxes. Each box must stay paired with the index shown.

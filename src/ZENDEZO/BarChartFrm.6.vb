@@ -187,10 +187,10 @@ Partial Public NotInheritable Class BarChartFrm
                     AxisHelper.EditTextLineWithButton(Button14, Chart.Axis(3).Label, StringTable.ReadString(87698), FormType)
                 Case Button52.Name
                     _pendingChangeCount = 18
-                    AxisHelper.EditTextLineWithButton(Button52, Chart.Legend.GLab(0).TxT, StringTable.ReadString(49581), FormType)
+                    AxisHelper.EditTextLineWithButton(Button52, Chart.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), FormType)
                 Case Button72.Name
                     _pendingChangeCount = 19
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), Chart.Legend.GLab(0).TxT, FormType)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), Chart.Legend.GroupLabels(0).TxT, FormType)
                 Case Button6.Name
                     _pendingChangeCount = 20
                     ' List boxes are zero-based while the legend arrays start at 1, so
@@ -199,66 +199,66 @@ Partial Public NotInheritable Class BarChartFrm
                     ' which gives position 0. GLab(0) itself is edited directly by Button52 and
                     ' Button72.
                     glabIndex1 = Chart.Legend.GroupOrder(CheckedListBox094.SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & glabIndex1.ToString() & StringTable.ReadString(49740), Chart.Legend.GLab(glabIndex1).TxT, FormType)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & glabIndex1.ToString() & StringTable.ReadString(49740), Chart.Legend.GroupLabels(glabIndex1).TxT, FormType)
                 Case Button15.Name
                     _pendingChangeCount = 21
                     glabIndex2 = Chart.Legend.GroupOrder(CheckedListBox094.SelectedIndex + 1)
-                    AxisHelper.EditTextLineWithButton(Button15, Chart.Legend.GLab(glabIndex2).TxT, StringTable.ReadString(49713) & glabIndex2.ToString() & StringTable.ReadString(49767), FormType)
+                    AxisHelper.EditTextLineWithButton(Button15, Chart.Legend.GroupLabels(glabIndex2).TxT, StringTable.ReadString(49713) & glabIndex2.ToString() & StringTable.ReadString(49767), FormType)
                 Case Button172.Name
                     _pendingChangeCount = 26
-                    AxisHelper.EditTextLineWithButton(Button172, Chart.Legend.VLab(0).TxT, StringTable.ReadString(49932), FormType)
+                    AxisHelper.EditTextLineWithButton(Button172, Chart.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), FormType)
                 Case ButtonNC11.Name
                     _pendingChangeCount = 27
                     ' _vLabIndexes maps the list position to a VLab index, as GroupOrder does for
                     ' groups.
                     vlabIndex1 = _vLabIndexes(CheckedListBox092.SelectedIndex + 1)
-                    AxisHelper.EditTextLineWithButton(ButtonNC11, Chart.Legend.VLab(vlabIndex1).TxT, StringTable.ReadString(50023) & vlabIndex1.ToString() & StringTable.ReadString(49767), FormType)
+                    AxisHelper.EditTextLineWithButton(ButtonNC11, Chart.Legend.ValueLabels2(vlabIndex1).TxT, StringTable.ReadString(50023) & vlabIndex1.ToString() & StringTable.ReadString(49767), FormType)
                 Case Button16.Name
                     _pendingChangeCount = 28
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), Chart.Legend.VLab(0).TxT, FormType)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), Chart.Legend.ValueLabels2(0).TxT, FormType)
                 Case ButtonNC10.Name
                     _pendingChangeCount = 29
                     vlabIndex2 = _vLabIndexes(CheckedListBox092.SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & vlabIndex2.ToString() & StringTable.ReadString(49740), Chart.Legend.VLab(vlabIndex2).TxT, FormType)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & vlabIndex2.ToString() & StringTable.ReadString(49740), Chart.Legend.ValueLabels2(vlabIndex2).TxT, FormType)
                 Case Button23.Name
                     _pendingChangeCount = 30
-                    AxisHelper.EditTextLineWithButton(Button23, Chart.Legend.SLab(0).TxT, StringTable.ReadString(50121), FormType)
+                    AxisHelper.EditTextLineWithButton(Button23, Chart.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), FormType)
                 Case ButtonNC15.Name
                     _pendingChangeCount = 31
                     ' _indexMapC maps the list position to an SLab index.
                     slabIndex1 = _indexMapC(CheckedListControl28.SelectedIndex + 1)
-                    AxisHelper.EditTextLineWithButton(ButtonNC15, Chart.Legend.SLab(slabIndex1).TxT, StringTable.ReadString(50216) & slabIndex1.ToString() & StringTable.ReadString(49767), FormType)
+                    AxisHelper.EditTextLineWithButton(ButtonNC15, Chart.Legend.SymbolLabels(slabIndex1).TxT, StringTable.ReadString(50216) & slabIndex1.ToString() & StringTable.ReadString(49767), FormType)
                 Case Button222.Name
                     _pendingChangeCount = 32
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), Chart.Legend.SLab(0).TxT, FormType)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), Chart.Legend.SymbolLabels(0).TxT, FormType)
                 Case ButtonNC14.Name
                     _pendingChangeCount = 33
                     slabIndex2 = _indexMapC(CheckedListControl28.SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & slabIndex2.ToString() & StringTable.ReadString(49740), Chart.Legend.SLab(slabIndex2).TxT, FormType)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & slabIndex2.ToString() & StringTable.ReadString(49740), Chart.Legend.SymbolLabels(slabIndex2).TxT, FormType)
                 Case ButtonNc6b.Name
                     _pendingChangeCount = 35
                     glabIndex3 = Chart.Legend.GroupOrder(CheckedListBox094.SelectedIndex + 1)
-                    AxisHelper.EditTextLineWithButton(ButtonNc6b, Chart.Legend.GLab(glabIndex3).Title, StringTable.ReadString(50322), FormType)
+                    AxisHelper.EditTextLineWithButton(ButtonNc6b, Chart.Legend.GroupLabels(glabIndex3).Title, StringTable.ReadString(50322), FormType)
                 Case ButtonNc4b.Name
                     _pendingChangeCount = 36
                     glabIndex4 = Chart.Legend.GroupOrder(CheckedListBox094.SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & glabIndex4.ToString() & StringTable.ReadString(50403), Chart.Legend.GLab(glabIndex4).Title, FormType)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & glabIndex4.ToString() & StringTable.ReadString(50403), Chart.Legend.GroupLabels(glabIndex4).Title, FormType)
                 Case ButtonNC13.Name
                     _pendingChangeCount = 39
                     vlabIndex3 = _vLabIndexes(CheckedListBox092.SelectedIndex + 1)
-                    AxisHelper.EditTextLineWithButton(ButtonNC13, Chart.Legend.VLab(vlabIndex3).Title, StringTable.ReadString(50526), FormType)
+                    AxisHelper.EditTextLineWithButton(ButtonNC13, Chart.Legend.ValueLabels2(vlabIndex3).Title, StringTable.ReadString(50526), FormType)
                 Case ButtonNC12.Name
                     _pendingChangeCount = 40
                     vlabIndex4 = _vLabIndexes(CheckedListBox092.SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) & vlabIndex4.ToString() & StringTable.ReadString(50403), Chart.Legend.VLab(vlabIndex4).Title, FormType)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) & vlabIndex4.ToString() & StringTable.ReadString(50403), Chart.Legend.ValueLabels2(vlabIndex4).Title, FormType)
                 Case ButtonControl2.Name
                     _pendingChangeCount = 41
                     slabIndex3 = _indexMapC(CheckedListControl28.SelectedIndex + 1)
-                    AxisHelper.EditTextLineWithButton(ButtonControl2, Chart.Legend.SLab(slabIndex3).Title, StringTable.ReadString(50526), FormType)
+                    AxisHelper.EditTextLineWithButton(ButtonControl2, Chart.Legend.SymbolLabels(slabIndex3).Title, StringTable.ReadString(50526), FormType)
                 Case ButtonNC16.Name
                     _pendingChangeCount = 42
                     slabIndex4 = _indexMapC(CheckedListControl28.SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & slabIndex4.ToString() & StringTable.ReadString(50403), Chart.Legend.SLab(slabIndex4).Title, FormType)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & slabIndex4.ToString() & StringTable.ReadString(50403), Chart.Legend.SymbolLabels(slabIndex4).Title, FormType)
                 Case ButtonControl48.Name
                     _pendingChangeCount = 201
                     AxisHelper.EditTickmarks(0, ButtonControl48, Chart.Axis(0).Line, Chart.Axis(0).TickMajor, StringTable.ReadString(87801), 0, FormType)
@@ -345,28 +345,28 @@ Partial Public NotInheritable Class BarChartFrm
                     oldNumVLab = Chart.Legend.NumVLab
                     ReDim oldVLab(oldNumVLab)
                     For k = 0 To Chart.Legend.NumVLab
-                        oldVLab(k) = CType(Chart.Legend.VLab(k).Clone(), LegendStructures.LegendGroupType)
+                        oldVLab(k) = CType(Chart.Legend.ValueLabels2(k).Clone(), LegendStructures.LegendGroupType)
                     Next
                     ' The legend keeps one VLab entry per reference line, followed by the extra
                     ' lines. NumVLab is rebuilt as NumLines + NumExtraLines, and every extra-line
                     ' entry moves up one slot so the new line's entry fits at index NumLines.
                     Chart.Legend.NumVLab = Chart.NumLines + Chart.NumExtraLines
-                    ReDim Chart.Legend.VLab(Chart.Legend.NumVLab)
+                    ReDim Chart.Legend.ValueLabels2(Chart.Legend.NumVLab)
                     lineCount = 0
                     For k2 = 0 To Chart.NumLines
                         If k2 < Chart.NumLines Then
-                            Chart.Legend.VLab(k2) = CType(oldVLab(k2).Clone(), LegendStructures.LegendGroupType)
+                            Chart.Legend.ValueLabels2(k2) = CType(oldVLab(k2).Clone(), LegendStructures.LegendGroupType)
                         Else
                             ' The slot at index NumLines gets a freshly configured entry instead
                             ' of a copy.
-                            PlotRenderer3.ConfigureLegendGroup(3, Chart.NumLines, Chart.Legend.VLab(k2))
+                            PlotRenderer3.ConfigureLegendGroup(3, Chart.NumLines, Chart.Legend.ValueLabels2(k2))
                         End If
                         lineCount += 1
                     Next
                     ' For example, NumLines grows from 2 to 3 with 2 extra lines. VLab(0..2) are
                     ' copied back, VLab(3) is new, and old entries 3 and 4 land at 4 and 5.
                     For k3 = 1 To Chart.NumExtraLines
-                        Chart.Legend.VLab(k3 + Chart.NumLines) = CType(oldVLab(k3 + Chart.NumLines - 1).Clone(), LegendStructures.LegendGroupType)
+                        Chart.Legend.ValueLabels2(k3 + Chart.NumLines) = CType(oldVLab(k3 + Chart.NumLines - 1).Clone(), LegendStructures.LegendGroupType)
                     Next
                     ' Lists are zero-based, so NumLines - 1 is the list position of the new line.
                     FillLineList(Chart.NumLines - 1)
@@ -378,7 +378,7 @@ Partial Public NotInheritable Class BarChartFrm
                     ' keeps its own legend entry.
                     If Chart.NumLines > 1 And lineIndex >= 0 Then
                         PlotFormFactory.RemoveArrayItem(Chart.NumLines, lineIndex, Chart.Line)
-                        PlotFormFactory.RemoveArrayItem(Chart.Legend.NumVLab, lineIndex, Chart.Legend.VLab)
+                        PlotFormFactory.RemoveArrayItem(Chart.Legend.NumVLab, lineIndex, Chart.Legend.ValueLabels2)
                         FillLineList(Chart.NumLines - 1)
                         FillVLabelList(Chart.NumLines - 1)
                     End If
@@ -427,8 +427,8 @@ Partial Public NotInheritable Class BarChartFrm
                         .LocationY = ""
                     End With
                     Chart.Legend.NumSLab = Chart.ExtraSymbols.NumRefs
-                    ReDim Preserve Chart.Legend.SLab(Chart.ExtraSymbols.NumRefs)
-                    PlotRenderer3.ConfigureLegendGroup(4, Chart.ExtraSymbols.NumRefs, Chart.Legend.SLab(Chart.ExtraSymbols.NumRefs))
+                    ReDim Preserve Chart.Legend.SymbolLabels(Chart.ExtraSymbols.NumRefs)
+                    PlotRenderer3.ConfigureLegendGroup(4, Chart.ExtraSymbols.NumRefs, Chart.Legend.SymbolLabels(Chart.ExtraSymbols.NumRefs))
                     ' The extra-symbol list is refilled with the position that was selected before
                     ' the add.
                     FillExtraSymbolList(symbolIndex)
@@ -451,7 +451,7 @@ Partial Public NotInheritable Class BarChartFrm
                         PlotFormFactory.RemoveArrayItem(Chart.ExtraSymbols.NumGroups, removeIndex, Chart.ExtraSymbols.Group)
                         PlotFormFactory.RemoveArrayItem(Chart.ExtraSymbols.NumRefs, removeIndex, Chart.ExtraSymbols.Ref)
                         PlotFormFactory.RemoveArrayItem(numGroups, removeIndex, Chart.ExtraSymbols.Value)
-                        PlotFormFactory.RemoveArrayItem(Chart.Legend.NumSLab, removeIndex, Chart.Legend.SLab)
+                        PlotFormFactory.RemoveArrayItem(Chart.Legend.NumSLab, removeIndex, Chart.Legend.SymbolLabels)
                         FillExtraSymbolList(newSelection)
                         FillSymbolList(newSelection)
                     End If

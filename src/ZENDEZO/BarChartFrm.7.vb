@@ -123,10 +123,10 @@ Partial Public NotInheritable Class BarChartFrm
 					If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
 						' e.Index is zero-based and the legend arrays start at 1, hence the +1.
 						' GroupOrder maps the list position to the GLab slot.
-						.GLab(.GroupOrder(e.Index + 1)).Show = 0
+						.GroupLabels(.GroupOrder(e.Index + 1)).Show = 0
 						CType(GetPanel12(), Control).Enabled = False
 					Else
-						.GLab(.GroupOrder(e.Index + 1)).Show = 1
+						.GroupLabels(.GroupOrder(e.Index + 1)).Show = 1
 						CType(GetPanel12(), Control).Enabled = True
 					End If
 				End With
@@ -140,10 +140,10 @@ Partial Public NotInheritable Class BarChartFrm
 				If Item <= Chart.Legend.NumVLab And Item > 0 Then
 					With Chart.Legend
 						If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
-							.VLab(Item).Show = 0
+							.ValueLabels2(Item).Show = 0
 							CType(GetPanelNC7(), Control).Enabled = False
 						Else
-							.VLab(Item).Show = 1
+							.ValueLabels2(Item).Show = 1
 							CType(GetPanelNC7(), Control).Enabled = True
 						End If
 					End With
@@ -157,10 +157,10 @@ Partial Public NotInheritable Class BarChartFrm
 				If Item <= Chart.Legend.NumSLab And Item > 0 Then
 					With Chart.Legend
 						If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
-							.SLab(Item).Show = 0
+							.SymbolLabels(Item).Show = 0
 							CType(GetPanelNC10(), Control).Enabled = False
 						Else
-							.SLab(Item).Show = 1
+							.SymbolLabels(Item).Show = 1
 							CType(GetPanelNC10(), Control).Enabled = True
 						End If
 					End With

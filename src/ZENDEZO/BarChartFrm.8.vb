@@ -75,24 +75,24 @@ Partial Public NotInheritable Class BarChartFrm
                     ' Rows are shown in GroupOrder, so the row number is mapped to the group's own
                     ' index before writing.
                     Gi = Chart.Legend.GroupOrder(GetCheckedListBox094().SelectedIndex + 1)
-                    Chart.Legend.GLab(Gi).TxT.Text = CType(GetTextBox10(), System.Windows.Forms.TextBox).Text
+                    Chart.Legend.GroupLabels(Gi).TxT.Text = CType(GetTextBox10(), System.Windows.Forms.TextBox).Text
                 Case GetTextBoxNC2().Name
                     ' Legend rows map to VLab entries through this table rather than by position.
                     i1 = _vLabIndexes(GetCheckedListBox092().SelectedIndex + 1)
-                    Chart.Legend.VLab(i1).TxT.Text = CType(GetTextBoxNC2(), System.Windows.Forms.TextBox).Text
+                    Chart.Legend.ValueLabels2(i1).TxT.Text = CType(GetTextBoxNC2(), System.Windows.Forms.TextBox).Text
                 Case GetTextBoxControl20().Name
                     ' Legend rows map to SLab entries through this table rather than by position.
                     i2 = _indexMapC(GetCheckedListControl28().SelectedIndex + 1)
-                    Chart.Legend.SLab(i2).TxT.Text = CType(GetTextBoxControl20(), System.Windows.Forms.TextBox).Text
+                    Chart.Legend.SymbolLabels(i2).TxT.Text = CType(GetTextBoxControl20(), System.Windows.Forms.TextBox).Text
                 Case GetTextBox108().Name
                     Gi = Chart.Legend.GroupOrder(GetCheckedListBox094().SelectedIndex + 1)
-                    Chart.Legend.GLab(Gi).Title.Text = CType(GetTextBox108(), System.Windows.Forms.TextBox).Text
+                    Chart.Legend.GroupLabels(Gi).Title.Text = CType(GetTextBox108(), System.Windows.Forms.TextBox).Text
                 Case GetTextBoxNC1().Name
                     i1 = _vLabIndexes(GetCheckedListBox092().SelectedIndex + 1)
-                    Chart.Legend.VLab(i1).Title.Text = CType(GetTextBoxNC1(), System.Windows.Forms.TextBox).Text
+                    Chart.Legend.ValueLabels2(i1).Title.Text = CType(GetTextBoxNC1(), System.Windows.Forms.TextBox).Text
                 Case GetTextBoxControl4().Name
                     i2 = _indexMapC(GetCheckedListControl28().SelectedIndex + 1)
-                    Chart.Legend.SLab(i2).Title.Text = CType(GetTextBoxControl4(), System.Windows.Forms.TextBox).Text
+                    Chart.Legend.SymbolLabels(i2).Title.Text = CType(GetTextBoxControl4(), System.Windows.Forms.TextBox).Text
 
                 Case Else
                     Gi = Chart.Legend.GroupOrder(GetCheckedListBox094().SelectedIndex + 1)

@@ -68,35 +68,35 @@ Partial Public NotInheritable Class BarChartFrm
                 Case GetSpinBox32().Name
                     Chart.Legend.ShiftH = Convert.ToInt32(GetSpinBox32().Value)
                 Case GetSpinBox052().Name
-                    Chart.Legend.SLab(0).SymbolSize = Convert.ToInt32(GetSpinBox052().Value)
+                    Chart.Legend.SymbolLabels(0).SymbolSize = Convert.ToInt32(GetSpinBox052().Value)
                 Case GetSpinBoxControl14().Name
                     ' A list position plus one goes through _indexMapC to an SLab index. SLab(0)
                     ' is set only by its own control.
-                    Chart.Legend.SLab(_indexMapC(GetCheckedListControl28().SelectedIndex + 1)).SymbolSize = Convert.ToInt32(GetSpinBoxControl14().Value)
+                    Chart.Legend.SymbolLabels(_indexMapC(GetCheckedListControl28().SelectedIndex + 1)).SymbolSize = Convert.ToInt32(GetSpinBoxControl14().Value)
                 Case GetSpinBox04().Name
-                    Chart.Legend.GLab(0).SymbolSize = Convert.ToInt32(GetSpinBox04().Value)
+                    Chart.Legend.GroupLabels(0).SymbolSize = Convert.ToInt32(GetSpinBox04().Value)
                 Case GetSpinBox33().Name
                     ' GroupOrder turns the displayed position into a GLab index. For example, a
                     ' selected index of 2 reads GroupOrder(3).
                     Dim T1 As Integer = Chart.Legend.GroupOrder(GetCheckedListBox094().SelectedIndex + 1)
-                    Chart.Legend.GLab(T1).SymbolSize = Convert.ToInt32(GetSpinBox33().Value)
+                    Chart.Legend.GroupLabels(T1).SymbolSize = Convert.ToInt32(GetSpinBox33().Value)
                 Case GetSpinBox084().Name
                     Dim T1 As Integer = Chart.Legend.GroupOrder(GetCheckedListBox094().SelectedIndex + 1)
-                    Chart.Legend.GLab(T1).VerticalSpace = Convert.ToInt32(GetSpinBox084().Value)
+                    Chart.Legend.GroupLabels(T1).VerticalSpace = Convert.ToInt32(GetSpinBox084().Value)
                 Case GetSpinBoxNC1().Name
                     ' VLab entries are reached through _vLabIndexes in the same way. VLab(0) has
                     ' separate controls.
-                    Chart.Legend.VLab(_vLabIndexes(GetCheckedListBox092().SelectedIndex + 1)).VerticalSpace = Convert.ToInt32(GetSpinBoxNC1().Value)
+                    Chart.Legend.ValueLabels2(_vLabIndexes(GetCheckedListBox092().SelectedIndex + 1)).VerticalSpace = Convert.ToInt32(GetSpinBoxNC1().Value)
                 Case GetSpinBoxNC4().Name
-                    Chart.Legend.SLab(_indexMapC(GetCheckedListControl28().SelectedIndex + 1)).VerticalSpace = Convert.ToInt32(GetSpinBoxNC4().Value)
+                    Chart.Legend.SymbolLabels(_indexMapC(GetCheckedListControl28().SelectedIndex + 1)).VerticalSpace = Convert.ToInt32(GetSpinBoxNC4().Value)
                 Case GetSpinBox29().Name
-                    Chart.Legend.VLab(0).Width = Convert.ToInt32(GetSpinBox29().Value)
+                    Chart.Legend.ValueLabels2(0).Width = Convert.ToInt32(GetSpinBox29().Value)
                 Case GetSpinBoxNC3().Name
-                    Chart.Legend.VLab(_vLabIndexes(GetCheckedListBox092().SelectedIndex + 1)).Width = Convert.ToInt32(GetSpinBoxNC3().Value)
+                    Chart.Legend.ValueLabels2(_vLabIndexes(GetCheckedListBox092().SelectedIndex + 1)).Width = Convert.ToInt32(GetSpinBoxNC3().Value)
                 Case GetSpinBox31().Name
-                    Chart.Legend.VLab(0).Length = Convert.ToInt32(GetSpinBox31().Value)
+                    Chart.Legend.ValueLabels2(0).Length = Convert.ToInt32(GetSpinBox31().Value)
                 Case GetSpinBoxNC2().Name
-                    Chart.Legend.VLab(_vLabIndexes(GetCheckedListBox092().SelectedIndex + 1)).Length = Convert.ToInt32(GetSpinBoxNC2().Value)
+                    Chart.Legend.ValueLabels2(_vLabIndexes(GetCheckedListBox092().SelectedIndex + 1)).Length = Convert.ToInt32(GetSpinBoxNC2().Value)
                 Case GetSpinSlot1().Name
                     Chart.PlotData.Margin(2) = Convert.ToInt32(GetSpinSlot1().Value)
                 Case GetSpinSlot2().Name

@@ -93,28 +93,28 @@ Partial Public Class BoxPlotFrm
                 Case GetPrecisionSpin().Name
                     _boxPlot.Legend.ShiftH = GetPrecisionSpin().Value
                 Case GetSpinBox12().Name
-                    _boxPlot.Legend.SLab(0).SymbolSize = GetSpinBox12().Value
+                    _boxPlot.Legend.SymbolLabels(0).SymbolSize = GetSpinBox12().Value
                 Case GetSpinBox42().Name
                     ' Entry 0 is set by its own spinner. The selected row reaches its entry
                     ' through _sLabIndexMap after the same one-based shift. For example,
                     ' SelectedIndex 2 reads _sLabIndexMap(3).
-                    _boxPlot.Legend.SLab(_sLabIndexMap(GetCheckedListBox49().SelectedIndex + 1)).SymbolSize = GetSpinBox42().Value
+                    _boxPlot.Legend.SymbolLabels(_sLabIndexMap(GetCheckedListBox49().SelectedIndex + 1)).SymbolSize = GetSpinBox42().Value
                 Case GetSpinBoxSlot38().Name
-                    _boxPlot.Legend.GLab(0).SymbolSize = GetSpinBoxSlot38().Value
+                    _boxPlot.Legend.GroupLabels(0).SymbolSize = GetSpinBoxSlot38().Value
                 Case GetSpinBox022().Name
                     ' Groups are listed in GroupOrder, so the list position is turned into a GLab
                     ' index before the symbol size is set.
                     Dim i As Integer = _boxPlot.Legend.GroupOrder(GetCheckedListBox09().SelectedIndex + 1)
-                    _boxPlot.Legend.GLab(i).SymbolSize = GetSpinBox022().Value
+                    _boxPlot.Legend.GroupLabels(i).SymbolSize = GetSpinBox022().Value
                 Case GetSpinBoxSlot44().Name
                     Dim j As Integer = _boxPlot.Legend.GroupOrder(GetCheckedListBox09().SelectedIndex + 1)
-                    _boxPlot.Legend.GLab(j).VerticalSpace = GetSpinBoxSlot44().Value
+                    _boxPlot.Legend.GroupLabels(j).VerticalSpace = GetSpinBoxSlot44().Value
                 Case GetSpinBoxNC64().Name
-                    _boxPlot.Legend.TLab(_itemIndexMap(GetCheckedListBox50().SelectedIndex + 1)).VerticalSpace = GetSpinBoxNC64().Value
+                    _boxPlot.Legend.TextLabels(_itemIndexMap(GetCheckedListBox50().SelectedIndex + 1)).VerticalSpace = GetSpinBoxNC64().Value
                 Case GetSpinBox11().Name
-                    _boxPlot.Legend.VLab(_vLabIndexMap(GetCheckedList1().SelectedIndex + 1)).VerticalSpace = GetSpinBox11().Value
+                    _boxPlot.Legend.ValueLabels2(_vLabIndexMap(GetCheckedList1().SelectedIndex + 1)).VerticalSpace = GetSpinBox11().Value
                 Case GetSpinBox31().Name
-                    _boxPlot.Legend.SLab(_sLabIndexMap(GetCheckedListBox49().SelectedIndex + 1)).VerticalSpace = GetSpinBox31().Value
+                    _boxPlot.Legend.SymbolLabels(_sLabIndexMap(GetCheckedListBox49().SelectedIndex + 1)).VerticalSpace = GetSpinBox31().Value
                 Case GetSpinBox1().Name
                     _boxPlot.LegendBP.Lab(0).SymbolSize = GetSpinBox1().Value
                 Case GetSpinBox3().Name
@@ -122,21 +122,21 @@ Partial Public Class BoxPlotFrm
                     ' same one-based shift as the other lists.
                     _boxPlot.LegendBP.Lab(_boxLabIndexes(GetCheckedListBoxControl58().SelectedIndex + 1)).Width = GetSpinBox3().Value
                 Case GetSpinBoxNC96().Name
-                    _boxPlot.Legend.TLab(0).Width = GetSpinBoxNC96().Value
+                    _boxPlot.Legend.TextLabels(0).Width = GetSpinBoxNC96().Value
                 Case GetSpinBoxNC72().Name
-                    _boxPlot.Legend.TLab(_itemIndexMap(GetCheckedListBox50().SelectedIndex + 1)).Width = GetSpinBoxNC72().Value
+                    _boxPlot.Legend.TextLabels(_itemIndexMap(GetCheckedListBox50().SelectedIndex + 1)).Width = GetSpinBoxNC72().Value
                 Case GetSpinBoxNC100().Name
-                    _boxPlot.Legend.TLab(0).Length = GetSpinBoxNC100().Value
+                    _boxPlot.Legend.TextLabels(0).Length = GetSpinBoxNC100().Value
                 Case GetSpinBoxNC70().Name
-                    _boxPlot.Legend.TLab(_itemIndexMap(GetCheckedListBox50().SelectedIndex + 1)).Length = GetSpinBoxNC70().Value
+                    _boxPlot.Legend.TextLabels(_itemIndexMap(GetCheckedListBox50().SelectedIndex + 1)).Length = GetSpinBoxNC70().Value
                 Case GetSpinBoxSlot16().Name
-                    _boxPlot.Legend.VLab(0).Width = GetSpinBoxSlot16().Value
+                    _boxPlot.Legend.ValueLabels2(0).Width = GetSpinBoxSlot16().Value
                 Case GetSpinBox13().Name
-                    _boxPlot.Legend.VLab(_vLabIndexMap(GetCheckedList1().SelectedIndex + 1)).Width = GetSpinBox13().Value
+                    _boxPlot.Legend.ValueLabels2(_vLabIndexMap(GetCheckedList1().SelectedIndex + 1)).Width = GetSpinBox13().Value
                 Case GetSpinBoxSlot20().Name
-                    _boxPlot.Legend.VLab(0).Length = GetSpinBoxSlot20().Value
+                    _boxPlot.Legend.ValueLabels2(0).Length = GetSpinBoxSlot20().Value
                 Case GetSpinBox122().Name
-                    _boxPlot.Legend.VLab(_vLabIndexMap(GetCheckedList1().SelectedIndex + 1)).Length = GetSpinBox122().Value
+                    _boxPlot.Legend.ValueLabels2(_vLabIndexMap(GetCheckedList1().SelectedIndex + 1)).Length = GetSpinBox122().Value
                 Case GetSpinBox53().Name
                     ' The plot margins are filled by index, not in spinner-name order: 53 sets 2,
                     ' 54 sets 3, the unnumbered spinner sets 0 and 55 sets 1.

@@ -39,7 +39,7 @@ Namespace ZENDEZO
             D = Me.GetCheckedListBox09.GetItemChecked(Me.GetCheckedListBox09.SelectedIndex)
             ' Only Show is written to the model. Every other field is copied from the model into
             ' the controls, and any non-zero flag counts as ticked.
-            With _boxPlot.Legend.GLab(TempGroup)
+            With _boxPlot.Legend.GroupLabels(TempGroup)
                 If D = False Then
                     .Show = 0
                     Me.GetPanelSlot43.Enabled = False
@@ -238,7 +238,7 @@ Namespace ZENDEZO
                 ' TempGroup 3 reads TxT(2), "Column Label" or "Value".
                 ChartHelpers.FillComboFromDelimited(Me.GetComboBoxNC78, TxT(TempGroup - 1))
                 
-                With _boxPlot.Legend.TLab(TempGroup)
+                With _boxPlot.Legend.TextLabels(TempGroup)
                     ' The check state is written back to the model as Show 0 or 1 before the saved
                     ' options are loaded. Both panels follow it, so an unticked label cannot be
                     ' edited.
@@ -444,7 +444,7 @@ Namespace ZENDEZO
             ' even though the check state has already been read.
             If TempGroup <= _boxPlot.Legend.NumVLab And TempGroup > 0 Then
                 
-                With _boxPlot.Legend.VLab(TempGroup)
+                With _boxPlot.Legend.ValueLabels2(TempGroup)
                     ' Show mirrors the tick, and GetPanel102 is enabled only for a shown vertical
                     ' label.
                     If D = False Then

@@ -13,54 +13,54 @@ Partial Public NotInheritable Class BoxPlotFrm
         Dim j As Integer = _sLabIndexMap(IG + 1)
         If j <= _boxPlot.Legend.NumSLab And j > 0 Then
             If Not boo Then
-                _boxPlot.Legend.SLab(j).Show = 0
+                _boxPlot.Legend.SymbolLabels(j).Show = 0
                 GetPanel30().Enabled = False
             Else
-                _boxPlot.Legend.SLab(j).Show = 1
+                _boxPlot.Legend.SymbolLabels(j).Show = 1
                 GetPanel30().Enabled = True
             End If
-            If _boxPlot.Legend.SLab(j).CustomFont = 0 Then
+            If _boxPlot.Legend.SymbolLabels(j).CustomFont = 0 Then
                 GetCheckBox48().Checked = False
             Else
                 GetCheckBox48().Checked = True
             End If
-            If _boxPlot.Legend.SLab(j).CustomLayout = 0 Then
+            If _boxPlot.Legend.SymbolLabels(j).CustomLayout = 0 Then
                 GetCheckBox47().Checked = False
             Else
                 GetCheckBox47().Checked = True
             End If
-            If _boxPlot.Legend.SLab(j).CustomTitle = 0 Then
+            If _boxPlot.Legend.SymbolLabels(j).CustomTitle = 0 Then
                 GetCheckBox38().Checked = False
             Else
                 GetCheckBox38().Checked = True
             End If
-            If _boxPlot.Legend.SLab(j).CustomSize = 0 Then
+            If _boxPlot.Legend.SymbolLabels(j).CustomSize = 0 Then
                 GetCheckBox44().Checked = False
             Else
                 GetCheckBox44().Checked = True
             End If
-            GetTextBox45().Text = _boxPlot.Legend.SLab(j).TxT.Text
-            GetTextBox37().Text = _boxPlot.Legend.SLab(j).Title.Text
-            If _boxPlot.Legend.SLab(j).SymbolSize > 0 Then
-                GetSpinBox42().Value = _boxPlot.Legend.SLab(j).SymbolSize
+            GetTextBox45().Text = _boxPlot.Legend.SymbolLabels(j).TxT.Text
+            GetTextBox37().Text = _boxPlot.Legend.SymbolLabels(j).Title.Text
+            If _boxPlot.Legend.SymbolLabels(j).SymbolSize > 0 Then
+                GetSpinBox42().Value = _boxPlot.Legend.SymbolLabels(j).SymbolSize
             Else
                 ' A symbol size of zero or less is reset to 100 and written back into the
                 ' structure, so selecting an entry can change the stored data.
-                _boxPlot.Legend.SLab(j).SymbolSize = 100
-                GetSpinBox42().Value = _boxPlot.Legend.SLab(j).SymbolSize
+                _boxPlot.Legend.SymbolLabels(j).SymbolSize = 100
+                GetSpinBox42().Value = _boxPlot.Legend.SymbolLabels(j).SymbolSize
             End If
 
-            If _boxPlot.Legend.SLab(j).NewColumn = 0 Then
+            If _boxPlot.Legend.SymbolLabels(j).NewColumn = 0 Then
                 GetCheckBox40().Checked = False
             Else
                 GetCheckBox40().Checked = True
             End If
-            If _boxPlot.Legend.SLab(j).ShowVertSpace = 0 Then
+            If _boxPlot.Legend.SymbolLabels(j).ShowVertSpace = 0 Then
                 GetCheckBox39().Checked = False
             Else
                 GetCheckBox39().Checked = True
             End If
-            GetSpinBox31().Value = _boxPlot.Legend.SLab(j).VerticalSpace
+            GetSpinBox31().Value = _boxPlot.Legend.SymbolLabels(j).VerticalSpace
             ' Legend symbols are rebuilt only while outliers are not shown.
             If Not _isOutlierShown Then
                 UpdateLegendSymbols()

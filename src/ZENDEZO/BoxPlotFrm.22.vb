@@ -193,7 +193,7 @@ Partial Public NotInheritable Class BoxPlotFrm
       If _boxPlot.Line(i).Active = 1 Then
         k = k + 1
         _vLabIndexMap(k) = i
-        If _boxPlot.Legend.VLab(i).Show = 0 Then
+        If _boxPlot.Legend.ValueLabels2(i).Show = 0 Then
           IsChecked = False
         Else
           IsChecked = True
@@ -205,12 +205,12 @@ Partial Public NotInheritable Class BoxPlotFrm
     For j = _boxPlot.NumLines + 1 To _boxPlot.Legend.NumVLab
       k = k + 1
       _vLabIndexMap(k) = j
-      If _boxPlot.Legend.VLab(j).Show = 0 Then
+      If _boxPlot.Legend.ValueLabels2(j).Show = 0 Then
         IsChecked = False
       Else
         IsChecked = True
       End If
-      n = GetCheckedList1().Items.Add(_boxPlot.Legend.VLab(j).RefLineLabel, IsChecked)
+      n = GetCheckedList1().Items.Add(_boxPlot.Legend.ValueLabels2(j).RefLineLabel, IsChecked)
     Next j
     ' Selection is set only when the list has items; an empty list keeps no selection.
     If k > 0 Then
@@ -248,7 +248,7 @@ Partial Public NotInheritable Class BoxPlotFrm
       ' is looked up by that group number too.
       ItemText = Prefix & _boxPlot.Legend.GroupOrder(i).ToString
       IsChecked = True
-      If _boxPlot.Legend.GLab(_boxPlot.Legend.GroupOrder(i)).Show = 0 Then
+      If _boxPlot.Legend.GroupLabels(_boxPlot.Legend.GroupOrder(i)).Show = 0 Then
         IsChecked = False
       End If
       j = GetCheckedListBox09().Items.Add(ItemText, IsChecked)
@@ -290,7 +290,7 @@ Partial Public NotInheritable Class BoxPlotFrm
       If _boxPlot.ExtraSymbols.Ref(i).Active <> 0 Then
         k = k + 1
         _sLabIndexMap(k) = i
-        If _boxPlot.Legend.SLab(i).Show = 0 Then
+        If _boxPlot.Legend.SymbolLabels(i).Show = 0 Then
           IsChecked = False
         Else
           IsChecked = True

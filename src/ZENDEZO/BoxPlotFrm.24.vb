@@ -133,7 +133,7 @@ Partial Public NotInheritable Class BoxPlotFrm
             If _boxPlot.Box.Side(0).ShowConnectBetween <> 0 Then
                 count = count + 1
                 _itemIndexMap(count) = 1
-                If _boxPlot.Legend.TLab(_itemIndexMap(count)).Show = 0 Then
+                If _boxPlot.Legend.TextLabels(_itemIndexMap(count)).Show = 0 Then
                     isChecked = False
                 Else
                     isChecked = True
@@ -148,7 +148,7 @@ Partial Public NotInheritable Class BoxPlotFrm
             If _boxPlot.Box.ShowConnectBetween50 <> 0 Then
                 count = count + 1
                 _itemIndexMap(count) = 2
-                If _boxPlot.Legend.TLab(_itemIndexMap(count)).Show = 0 Then
+                If _boxPlot.Legend.TextLabels(_itemIndexMap(count)).Show = 0 Then
                     isChecked = False
                 Else
                     isChecked = True
@@ -167,7 +167,7 @@ Partial Public NotInheritable Class BoxPlotFrm
             If _boxPlot.Box.Side(1).ShowConnectBetween <> 0 Then
                 count = count + 1
                 _itemIndexMap(count) = 3
-                If _boxPlot.Legend.TLab(_itemIndexMap(count)).Show = 0 Then
+                If _boxPlot.Legend.TextLabels(_itemIndexMap(count)).Show = 0 Then
                     isChecked = False
                 Else
                     isChecked = True
@@ -182,7 +182,7 @@ Partial Public NotInheritable Class BoxPlotFrm
             If _boxPlot.Box.ShowConnectBetweenMeans <> 0 Then
                 count = count + 1
                 _itemIndexMap(count) = 4
-                If _boxPlot.Legend.TLab(_itemIndexMap(count)).Show = 0 Then
+                If _boxPlot.Legend.TextLabels(_itemIndexMap(count)).Show = 0 Then
                     isChecked = False
                 Else
                     isChecked = True
@@ -193,7 +193,7 @@ Partial Public NotInheritable Class BoxPlotFrm
             If _boxPlot.Box.Side(0).ShowConnectBetween <> 0 Then
                 count = count + 1
                 _itemIndexMap(count) = 1
-                If _boxPlot.Legend.TLab(_itemIndexMap(count)).Show = 0 Then
+                If _boxPlot.Legend.TextLabels(_itemIndexMap(count)).Show = 0 Then
                     isChecked = False
                 Else
                     isChecked = True
@@ -208,7 +208,7 @@ Partial Public NotInheritable Class BoxPlotFrm
             If _boxPlot.Box.ShowConnectBetween50 <> 0 Then
                 count = count + 1
                 _itemIndexMap(count) = 2
-                If _boxPlot.Legend.TLab(_itemIndexMap(count)).Show = 0 Then
+                If _boxPlot.Legend.TextLabels(_itemIndexMap(count)).Show = 0 Then
                     isChecked = False
                 Else
                     isChecked = True
@@ -227,7 +227,7 @@ Partial Public NotInheritable Class BoxPlotFrm
             If _boxPlot.Box.Side(1).ShowConnectBetween <> 0 Then
                 count = count + 1
                 _itemIndexMap(count) = 3
-                If _boxPlot.Legend.TLab(_itemIndexMap(count)).Show = 0 Then
+                If _boxPlot.Legend.TextLabels(_itemIndexMap(count)).Show = 0 Then
                     isChecked = False
                 Else
                     isChecked = True
@@ -242,7 +242,7 @@ Partial Public NotInheritable Class BoxPlotFrm
             If _boxPlot.Box.Side(0).ShowConnectWithin <> 0 Then
                 count = count + 1
                 _itemIndexMap(count) = 4
-                If _boxPlot.Legend.TLab(_itemIndexMap(count)).Show = 0 Then
+                If _boxPlot.Legend.TextLabels(_itemIndexMap(count)).Show = 0 Then
                     isChecked = False
                 Else
                     isChecked = True
@@ -257,7 +257,7 @@ Partial Public NotInheritable Class BoxPlotFrm
             If _boxPlot.Box.ShowConnectWithin50 <> 0 Then
                 count = count + 1
                 _itemIndexMap(count) = 5
-                If _boxPlot.Legend.TLab(_itemIndexMap(count)).Show = 0 Then
+                If _boxPlot.Legend.TextLabels(_itemIndexMap(count)).Show = 0 Then
                     isChecked = False
                 Else
                     isChecked = True
@@ -276,7 +276,7 @@ Partial Public NotInheritable Class BoxPlotFrm
             If _boxPlot.Box.Side(1).ShowConnectWithin <> 0 Then
                 count = count + 1
                 _itemIndexMap(count) = 6
-                If _boxPlot.Legend.TLab(_itemIndexMap(count)).Show = 0 Then
+                If _boxPlot.Legend.TextLabels(_itemIndexMap(count)).Show = 0 Then
                     isChecked = False
                 Else
                     isChecked = True
@@ -291,7 +291,7 @@ Partial Public NotInheritable Class BoxPlotFrm
             If _boxPlot.Box.ShowConnectBetweenMeans <> 0 Then
                 count = count + 1
                 _itemIndexMap(count) = 7
-                If _boxPlot.Legend.TLab(_itemIndexMap(count)).Show = 0 Then
+                If _boxPlot.Legend.TextLabels(_itemIndexMap(count)).Show = 0 Then
                     isChecked = False
                 Else
                     isChecked = True
@@ -301,7 +301,7 @@ Partial Public NotInheritable Class BoxPlotFrm
             If _boxPlot.Box.ShowConnectWithinMeans <> 0 Then
                 count = count + 1
                 _itemIndexMap(count) = 8
-                If _boxPlot.Legend.TLab(_itemIndexMap(count)).Show = 0 Then
+                If _boxPlot.Legend.TextLabels(_itemIndexMap(count)).Show = 0 Then
                     isChecked = False
                 Else
                     isChecked = True
@@ -404,7 +404,7 @@ Partial Public NotInheritable Class BoxPlotFrm
         ' existing entries' settings. Growing adds default entries, and shrinking drops the
         ' trailing ones.
         _boxPlot.Legend.NumSLab = _boxPlot.ExtraSymbols.NumRefs
-        ReDim Preserve _boxPlot.Legend.SLab(_boxPlot.ExtraSymbols.NumRefs)
+        ReDim Preserve _boxPlot.Legend.SymbolLabels(_boxPlot.ExtraSymbols.NumRefs)
 
         ' The resize must come first, because the refs are reloaded over the resized SLab. The
         ' earlier selection (0 if none) is passed in.

@@ -20,7 +20,7 @@ Partial Public NotInheritable Class BoxPlotFrm
         Dim temp(n) As LegendStructures.LegendGroupType
 
         For i = 0 To n
-            temp(i) = CType(_boxPlot.Legend.VLab(i).Clone(), LegendStructures.LegendGroupType)
+            temp(i) = CType(_boxPlot.Legend.ValueLabels2(i).Clone(), LegendStructures.LegendGroupType)
         Next i
 
         ' The new size is set before the old entries are copied back. The copy loop below needs
@@ -29,10 +29,10 @@ Partial Public NotInheritable Class BoxPlotFrm
 
         ' ReDim without Preserve drops every old entry, which is why they were cloned into temp
         ' first.
-        ReDim _boxPlot.Legend.VLab(_boxPlot.Legend.NumVLab)
+        ReDim _boxPlot.Legend.ValueLabels2(_boxPlot.Legend.NumVLab)
 
         For i = 0 To _boxPlot.NumLines
-            _boxPlot.Legend.VLab(i) = CType(temp(i).Clone(), LegendStructures.LegendGroupType)
+            _boxPlot.Legend.ValueLabels2(i) = CType(temp(i).Clone(), LegendStructures.LegendGroupType)
         Next i
 
         Dim lineNum = _boxPlot.NumLines
@@ -51,12 +51,12 @@ Partial Public NotInheritable Class BoxPlotFrm
             lineNum = lineNum + 1
 
             If loc > 0 Then
-                _boxPlot.Legend.VLab(lineNum) = CType(temp(loc).Clone(), LegendStructures.LegendGroupType)
+                _boxPlot.Legend.ValueLabels2(lineNum) = CType(temp(loc).Clone(), LegendStructures.LegendGroupType)
             Else
 
                 ' An extra line with no earlier entry gets a hidden, one-line default entry,
                 ' tagged with its label so the next rebuild can find it.
-                With _boxPlot.Legend.VLab(lineNum)
+                With _boxPlot.Legend.ValueLabels2(lineNum)
                     .TxT.Txt(1) = varLabel
                     .TxT.TxtLines = 1
                     .Title.Txt(1) = StringTable.ReadString(50523)

@@ -12,7 +12,7 @@ Namespace ZENDEZO
 
                     ' The legend row comes from the selected item's position plus one. With no
                     ' selection, SelectedIndex is -1, so map entry 0 is read.
-                    Case GetComboBoxNC78().Name : _boxPlot.Legend.TLab(_itemIndexMap(GetCheckedListBox50().SelectedIndex + 1)).TxT.Text = GetComboBoxNC78().Text
+                    Case GetComboBoxNC78().Name : _boxPlot.Legend.TextLabels(_itemIndexMap(GetCheckedListBox50().SelectedIndex + 1)).TxT.Text = GetComboBoxNC78().Text
                     Case GetComboBox08().Name : _boxPlot.Axis(0).Label.Text = GetComboBox08().Text
                     Case GetComboBox26().Name : _boxPlot.Axis(1).Label.Text = GetComboBox26().Text
                     Case GetComboBox09().Name : _boxPlot.Axis(2).Label.Text = GetComboBox09().Text
@@ -91,8 +91,8 @@ Namespace ZENDEZO
 
                         ' GroupOrder turns the list position into a group index. Show is stored as
                         ' 0 or 1.
-                        If e.NewValue = CheckState.Unchecked Then .GLab(.GroupOrder(e.Index + 1)).Show = 0 : GetPanelSlot43().Enabled = False _
-            Else .GLab(.GroupOrder(e.Index + 1)).Show = 1 : GetPanelSlot43().Enabled = True
+                        If e.NewValue = CheckState.Unchecked Then .GroupLabels(.GroupOrder(e.Index + 1)).Show = 0 : GetPanelSlot43().Enabled = False _
+            Else .GroupLabels(.GroupOrder(e.Index + 1)).Show = 1 : GetPanelSlot43().Enabled = True
                     End With
                     RunBackgroundUpdate()
                 Case GetCheckedListBoxControl58().Name
@@ -111,8 +111,8 @@ Namespace ZENDEZO
                     vRow = _itemIndexMap(e.Index + 1)
                     If vRow <= _boxPlot.Legend.NumTLab And vRow > 0 Then
                         With _boxPlot.Legend
-                            If e.NewValue = CheckState.Unchecked Then .TLab(vRow).Show = 0 : GetPanelNC522().Enabled = False : GetPanelNC322().Enabled = False _
-            Else .TLab(vRow).Show = 1 : GetPanelNC522().Enabled = True : GetPanelNC322().Enabled = True
+                            If e.NewValue = CheckState.Unchecked Then .TextLabels(vRow).Show = 0 : GetPanelNC522().Enabled = False : GetPanelNC322().Enabled = False _
+            Else .TextLabels(vRow).Show = 1 : GetPanelNC522().Enabled = True : GetPanelNC322().Enabled = True
                         End With
                         RunBackgroundUpdate()
                     End If
@@ -121,8 +121,8 @@ Namespace ZENDEZO
                     vRow = _vLabIndexMap(e.Index + 1)
                     If vRow <= _boxPlot.Legend.NumVLab And vRow > 0 Then
                         With _boxPlot.Legend
-                            If e.NewValue = CheckState.Unchecked Then .VLab(vRow).Show = 0 : GetPanel102().Enabled = False _
-            Else .VLab(vRow).Show = 1 : GetPanel102().Enabled = True
+                            If e.NewValue = CheckState.Unchecked Then .ValueLabels2(vRow).Show = 0 : GetPanel102().Enabled = False _
+            Else .ValueLabels2(vRow).Show = 1 : GetPanel102().Enabled = True
                         End With
                         RunBackgroundUpdate()
                     End If
@@ -132,8 +132,8 @@ Namespace ZENDEZO
                     vRow = _sLabIndexMap(e.Index + 1)
                     If vRow <= _boxPlot.Legend.NumSLab And vRow > 0 Then
                         With _boxPlot.Legend
-                            If e.NewValue = CheckState.Unchecked Then .SLab(vRow).Show = 0 : GetPanel30().Enabled = False _
-            Else .SLab(vRow).Show = 1 : GetPanel30().Enabled = True   '   16 Apr 2015
+                            If e.NewValue = CheckState.Unchecked Then .SymbolLabels(vRow).Show = 0 : GetPanel30().Enabled = False _
+            Else .SymbolLabels(vRow).Show = 1 : GetPanel30().Enabled = True   '   16 Apr 2015
                         End With
                         RunBackgroundUpdate()
                     End If

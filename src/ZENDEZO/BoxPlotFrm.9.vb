@@ -53,21 +53,21 @@ Partial Public NotInheritable Class BoxPlotFrm
             Case GetTextBoxSlot47().Name
                 ' GroupOrder turns the list position into the GLab index.
                 Dim I As Integer = _boxPlot.Legend.GroupOrder(GetCheckedListBox09().SelectedIndex + 1)
-                _boxPlot.Legend.GLab(I).TxT.Text = GetTextBoxSlot47().Text
+                _boxPlot.Legend.GroupLabels(I).TxT.Text = GetTextBoxSlot47().Text
             Case GetTextBoxNC40().Name
                 ' The list position goes through _itemIndexMap, so list order need not match TLab
                 ' order.
-                _boxPlot.Legend.TLab(_itemIndexMap(GetCheckedListBox50().SelectedIndex + 1)).CombiningText = GetTextBoxNC40().Text
+                _boxPlot.Legend.TextLabels(_itemIndexMap(GetCheckedListBox50().SelectedIndex + 1)).CombiningText = GetTextBoxNC40().Text
             Case GetTextBoxControl48().Name
                 _boxPlot.LegendBP.Lab(_boxLabIndexes(GetCheckedListBoxControl58().SelectedIndex + 1)).CombiningText = GetTextBoxControl48().Text
             Case GetTextBox23().Name
-                _boxPlot.Legend.VLab(_vLabIndexMap(GetCheckedList1().SelectedIndex + 1)).TxT.Text = GetTextBox23().Text
+                _boxPlot.Legend.ValueLabels2(_vLabIndexMap(GetCheckedList1().SelectedIndex + 1)).TxT.Text = GetTextBox23().Text
             Case GetTextBox45().Name
-                _boxPlot.Legend.SLab(_sLabIndexMap(GetCheckedListBox49().SelectedIndex + 1)).TxT.Text = GetTextBox45().Text
+                _boxPlot.Legend.SymbolLabels(_sLabIndexMap(GetCheckedListBox49().SelectedIndex + 1)).TxT.Text = GetTextBox45().Text
 
             Case GetTextBoxSlot51().Name
                 Dim I As Integer = _boxPlot.Legend.GroupOrder(GetCheckedListBox09().SelectedIndex + 1)
-                _boxPlot.Legend.GLab(I).Title.Text = GetTextBoxSlot51().Text
+                _boxPlot.Legend.GroupLabels(I).Title.Text = GetTextBoxSlot51().Text
             Case GetTextBox1().Name
                 _boxPlot.LegendBP.Lab(_boxLabIndexes(GetCheckedListBoxControl58().SelectedIndex + 1)).TxT.Text = GetTextBox1().Text
 
@@ -75,11 +75,11 @@ Partial Public NotInheritable Class BoxPlotFrm
             Case GetTextBoxControl68().Name
                 _boxPlot.LegendBP.Lab(_boxLabIndexes(GetCheckedListBoxControl58().SelectedIndex + 1)).Title.Text = GetTextBoxControl68().Text
             Case GetTextBoxNC60().Name
-                _boxPlot.Legend.TLab(_itemIndexMap(GetCheckedListBox50().SelectedIndex + 1)).Title.Text = GetTextBoxNC60().Text
+                _boxPlot.Legend.TextLabels(_itemIndexMap(GetCheckedListBox50().SelectedIndex + 1)).Title.Text = GetTextBoxNC60().Text
             Case GetTextBox19().Name
-                _boxPlot.Legend.VLab(_vLabIndexMap(GetCheckedList1().SelectedIndex + 1)).Title.Text = GetTextBox19().Text
+                _boxPlot.Legend.ValueLabels2(_vLabIndexMap(GetCheckedList1().SelectedIndex + 1)).Title.Text = GetTextBox19().Text
             Case GetTextBox37().Name
-                _boxPlot.Legend.SLab(_sLabIndexMap(GetCheckedListBox49().SelectedIndex + 1)).Title.Text = GetTextBox37().Text
+                _boxPlot.Legend.SymbolLabels(_sLabIndexMap(GetCheckedListBox49().SelectedIndex + 1)).Title.Text = GetTextBox37().Text
 
             Case GetTextBox3().Name
                 _boxPlot.HP.BinNumMinStr = GetTextBox3().Text

@@ -141,12 +141,12 @@ Namespace ZENDEZO
                         ' The choice applies to the group selected in CheckedList1, not to the
                         ' whole legend.
                         Q = _groupIds(get_CheckedList1().SelectedIndex + 1)
-                        _scatterPlot.Legend.TLab(Q).ShowSymbols = ComboBoxSix().SelectedIndex
+                        _scatterPlot.Legend.TextLabels(Q).ShowSymbols = ComboBoxSix().SelectedIndex
                     Case ComboBoxSeven().Name
                         ' _groupIds is read one place past the list index, so list row 0 uses
                         ' _groupIds(1).
                         ID = _groupIds(get_CheckedList1().SelectedIndex + 1)
-                        _scatterPlot.Legend.TLab(ID).LabelOrder = ComboBoxSeven().SelectedIndex
+                        _scatterPlot.Legend.TextLabels(ID).LabelOrder = ComboBoxSeven().SelectedIndex
                     Case ComboBoxNine().Name
                         _scatterPlot.Legend.EntryDirection = ComboBoxNine().SelectedIndex
                     Case ComboBoxEight().Name

@@ -93,7 +93,7 @@ Partial Public NotInheritable Class CFPlotFrm
         Dim CurG As Integer = _scatterPlot.Legend.GroupOrder(CheckedList4.SelectedIndex + 1)
         ' This requires a selected item. SelectedIndex -1 would make GetItemChecked throw.
         Dim state As Boolean = CheckedList4.GetItemChecked(CheckedList4.SelectedIndex)
-        With _scatterPlot.Legend.GLab(CurG)
+        With _scatterPlot.Legend.GroupLabels(CurG)
             If state = False Then
                 .Show = 0
                 GetPanel36.Enabled = False
@@ -213,7 +213,7 @@ Partial Public NotInheritable Class CFPlotFrm
         If GNum > 0 Then
             ' Picks the delimited choice string for this group. GNum 1 uses GRef(0).
             ChartHelpers.FillComboFromDelimited(GetComboBox22, GRef(GNum - 1))
-            With _scatterPlot.Legend.TLab(GNum)
+            With _scatterPlot.Legend.TextLabels(GNum)
                 If Visible = False Then
                     ' Loading also writes the list's check state back into .Show, so the stored
                     ' visibility follows the checkbox, not the other way round.
@@ -286,7 +286,7 @@ Partial Public NotInheritable Class CFPlotFrm
         ' Only indices from 1 to NumVLab are loaded. A 0 in _groupValues leaves the controls as
         ' they were.
         If GNum <= _scatterPlot.Legend.NumVLab And GNum > 0 Then
-            With _scatterPlot.Legend.VLab(GNum)
+            With _scatterPlot.Legend.ValueLabels2(GNum)
                 If .Show = 0 Then
                     GetPanel50.Enabled = False
                 Else
@@ -344,7 +344,7 @@ Partial Public NotInheritable Class CFPlotFrm
         ' Only indices from 1 to NumSLab are loaded. A 0 in _sLabIndex leaves the controls as they
         ' were.
         If GNum <= _scatterPlot.Legend.NumSLab And GNum > 0 Then
-            With _scatterPlot.Legend.SLab(GNum)
+            With _scatterPlot.Legend.SymbolLabels(GNum)
                 If Visible = False Then
                     .Show = 0
                     GetPanel63.Enabled = False

@@ -182,7 +182,7 @@ Partial Public NotInheritable Class CFPlotFrm
 				' _groupValues(k) holds the VLab number shown at list position k - 1. Slot 0 stays
 				' unused.
 				_groupValues(index) = i
-				If _scatterPlot.Legend.VLab(i).Show = 0 Then
+				If _scatterPlot.Legend.ValueLabels2(i).Show = 0 Then
 					vlab = False
 				Else
 					vlab = True
@@ -196,12 +196,12 @@ Partial Public NotInheritable Class CFPlotFrm
 		For i = _scatterPlot.NumLines + 1 To _scatterPlot.Legend.NumVLab
 			index += 1
 			_groupValues(index) = i
-			If _scatterPlot.Legend.VLab(i).Show = 0 Then
+			If _scatterPlot.Legend.ValueLabels2(i).Show = 0 Then
 				vlab = False
 			Else
 				vlab = True
 			End If
-            CheckedList3.Items.Add(_scatterPlot.Legend.VLab(i).RefLineLabel, vlab)
+            CheckedList3.Items.Add(_scatterPlot.Legend.ValueLabels2(i).RefLineLabel, vlab)
 		Next i
 
 
@@ -241,7 +241,7 @@ Partial Public NotInheritable Class CFPlotFrm
 			tempStr = Reporting.StringTable.ReadString(62041) & _scatterPlot.Legend.GroupOrder(i).ToString
 			glabOn = True
 
-			If _scatterPlot.Legend.GLab(_scatterPlot.Legend.GroupOrder(i)).Show = 0 Then glabOn = False
+			If _scatterPlot.Legend.GroupLabels(_scatterPlot.Legend.GroupOrder(i)).Show = 0 Then glabOn = False
             CheckedList4.Items.Add(tempStr, glabOn)
 		Next i
 
@@ -286,7 +286,7 @@ Partial Public NotInheritable Class CFPlotFrm
 				index += 1
 				_sLabIndex(index) = i
 				tempStr = Reporting.StringTable.ReadString(62054) & i.ToString
-				If _scatterPlot.Legend.SLab(i).Show = 0 Then
+				If _scatterPlot.Legend.SymbolLabels(i).Show = 0 Then
 					sbOn = False
 				Else
 					sbOn = True

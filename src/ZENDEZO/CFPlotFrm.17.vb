@@ -284,7 +284,7 @@ Partial Public NotInheritable Class CFPlotFrm
 		If _scatterPlot.RegLine.Active Then
 			k = k + 1
 			_groupIds(k) = 1
-			If _scatterPlot.Legend.TLab(_groupIds(k)).Show Then
+			If _scatterPlot.Legend.TextLabels(_groupIds(k)).Show Then
 				T = True
 			Else
 				T = False
@@ -295,7 +295,7 @@ Partial Public NotInheritable Class CFPlotFrm
 		If _scatterPlot.ResidLine.Active Then
 			k = k + 1
 			_groupIds(k) = 2
-			If _scatterPlot.Legend.TLab(_groupIds(k)).Show Then
+			If _scatterPlot.Legend.TextLabels(_groupIds(k)).Show Then
 				T = True
 			Else
 				T = False
@@ -306,7 +306,7 @@ Partial Public NotInheritable Class CFPlotFrm
 		If _scatterPlot.CLInd.Active Then
 			k = k + 1
 			_groupIds(k) = 3
-			If _scatterPlot.Legend.TLab(_groupIds(k)).Show Then
+			If _scatterPlot.Legend.TextLabels(_groupIds(k)).Show Then
 				T = True
 			Else
 				T = False
@@ -317,7 +317,7 @@ Partial Public NotInheritable Class CFPlotFrm
 		If _scatterPlot.Loess.Active Then
 			k = k + 1
 			_groupIds(k) = 4
-			If _scatterPlot.Legend.TLab(_groupIds(k)).Show Then
+			If _scatterPlot.Legend.TextLabels(_groupIds(k)).Show Then
 				T = True
 			Else
 				T = False
@@ -328,7 +328,7 @@ Partial Public NotInheritable Class CFPlotFrm
 		If _scatterPlot.Spline.Active Then
 			k = k + 1
 			_groupIds(k) = 5
-			If _scatterPlot.Legend.TLab(_groupIds(k)).Show Then
+			If _scatterPlot.Legend.TextLabels(_groupIds(k)).Show Then
 				T = True
 			Else
 				T = False
@@ -339,7 +339,7 @@ Partial Public NotInheritable Class CFPlotFrm
 		If _scatterPlot.ConnLine.Active Then
 			k = k + 1
 			_groupIds(k) = 6
-			If _scatterPlot.Legend.TLab(_groupIds(k)).Show Then
+			If _scatterPlot.Legend.TextLabels(_groupIds(k)).Show Then
 				T = True
 			Else
 				T = False
@@ -350,7 +350,7 @@ Partial Public NotInheritable Class CFPlotFrm
 		If _scatterPlot.MeanLineVert.Active Then
 			k = k + 1
 			_groupIds(k) = 7
-			If _scatterPlot.Legend.TLab(_groupIds(k)).Show Then
+			If _scatterPlot.Legend.TextLabels(_groupIds(k)).Show Then
 				T = True
 			Else
 				T = False
@@ -361,7 +361,7 @@ Partial Public NotInheritable Class CFPlotFrm
 		If _scatterPlot.MeanLineHort.Active Then
 			k = k + 1
 			_groupIds(k) = 8
-			If _scatterPlot.Legend.TLab(_groupIds(k)).Show Then
+			If _scatterPlot.Legend.TextLabels(_groupIds(k)).Show Then
 				T = True
 			Else
 				T = False
@@ -407,7 +407,7 @@ Partial Public NotInheritable Class CFPlotFrm
 		_scatterPlot.Legend.NumSLab = _scatterPlot.ExtraSymbols.NumRefs
 		' Preserve keeps the existing legend symbols. The array is resized to one slot per symbol
 		' reference.
-		ReDim Preserve _scatterPlot.Legend.SLab(_scatterPlot.ExtraSymbols.NumRefs)
+		ReDim Preserve _scatterPlot.Legend.SymbolLabels(_scatterPlot.ExtraSymbols.NumRefs)
 		FillExtraSymbolList(i)
 	End Sub
 

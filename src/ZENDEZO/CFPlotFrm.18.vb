@@ -26,16 +26,16 @@ Partial Public NotInheritable Class CFPlotFrm
         Dim A As Integer
         'save original legend group information
         For I = 0 To _scatterPlot.Legend.NumVLab
-            OrigVLab(I) = CType(_scatterPlot.Legend.VLab(I).Clone, LegendStructures.LegendGroupType)
+            OrigVLab(I) = CType(_scatterPlot.Legend.ValueLabels2(I).Clone, LegendStructures.LegendGroupType)
         Next I
         'Restore all original legend information
         _scatterPlot.Legend.NumVLab = _scatterPlot.NumLines + _scatterPlot.NumExtraLines
         ' Example: 2 lines and 3 extra lines give NumVLab = 5, with line groups at 0 to 2 and
         ' reference groups at 3 to 5.
-        ReDim _scatterPlot.Legend.VLab(_scatterPlot.Legend.NumVLab)
+        ReDim _scatterPlot.Legend.ValueLabels2(_scatterPlot.Legend.NumVLab)
         ' Copies by index, so the old legend must already hold at least NumLines + 1 groups.
         For J = 0 To _scatterPlot.NumLines
-            _scatterPlot.Legend.VLab(J) = CType(OrigVLab(J).Clone, LegendStructures.LegendGroupType)
+            _scatterPlot.Legend.ValueLabels2(J) = CType(OrigVLab(J).Clone, LegendStructures.LegendGroupType)
         Next J
         OnAt = _scatterPlot.NumLines
         For K = 1 To _scatterPlot.NumExtraLines
@@ -52,10 +52,10 @@ Partial Public NotInheritable Class CFPlotFrm
             ' cannot be a real hit.
             If Ptr > 0 Then
                 'copy original legend information
-                _scatterPlot.Legend.VLab(OnAt) = CType(OrigVLab(Ptr).Clone, LegendStructures.LegendGroupType)
+                _scatterPlot.Legend.ValueLabels2(OnAt) = CType(OrigVLab(Ptr).Clone, LegendStructures.LegendGroupType)
             Else
                 'initialize the new legend group
-                With _scatterPlot.Legend.VLab(OnAt)
+                With _scatterPlot.Legend.ValueLabels2(OnAt)
                     .TxT.Text(1) = Lab
                     .TxT.ClearStyle(1)
                     .Title.Text(1) = StringTable.ReadString(50523)

@@ -13,7 +13,7 @@ Namespace ZENDEZO
 			If Z = GetComboBox22().Name Then
 				' SelectedIndex is zero-based and _groupIds starts at 1, hence the +1; the caption
 				' goes to whichever title group is selected in CheckedList1.
-				_scatterPlot.Legend.TLab(_groupIds(get_CheckedList1().SelectedIndex + 1)).TxT.Text = CType(GetComboBox22(), System.Windows.Forms.ComboBox).Text
+				_scatterPlot.Legend.TextLabels(_groupIds(get_CheckedList1().SelectedIndex + 1)).TxT.Text = CType(GetComboBox22(), System.Windows.Forms.ComboBox).Text
 			ElseIf Z = GetComboBox013().Name Then
 				_scatterPlot.Axis(0).Label.Text = CType(GetComboBox013(), System.Windows.Forms.ComboBox).Text
 			ElseIf Z = GetComboBox2().Name Then
@@ -145,7 +145,7 @@ Namespace ZENDEZO
 
 			If Z = get_CheckedList4().Name Then
 				' GroupOrder maps the one-based list position to the GLab entry.
-				With _scatterPlot.Legend.GLab(_scatterPlot.Legend.GroupOrder(e.Index + 1))
+				With _scatterPlot.Legend.GroupLabels(_scatterPlot.Legend.GroupOrder(e.Index + 1))
 					If e.NewValue = CheckState.Unchecked Then
 						' Each edit panel is enabled only while its item is shown, so settings for
 						' hidden items cannot be edited.
@@ -162,7 +162,7 @@ Namespace ZENDEZO
 				k = _groupIds(e.Index + 1)
 				' Indices outside 1 to NumTLab skip both the change and the redraw.
 				If ((k <= _scatterPlot.Legend.NumTLab) And (k > 0)) Then
-					With _scatterPlot.Legend.TLab(k)
+					With _scatterPlot.Legend.TextLabels(k)
 						If e.NewValue = CheckState.Unchecked Then
 							.Show = 0
 							GetPanel35().Enabled = False
@@ -180,7 +180,7 @@ Namespace ZENDEZO
 				k = _groupValues(e.Index + 1)
 				' Same range rule as the title groups, with the bound taken from NumVLab.
 				If ((k <= _scatterPlot.Legend.NumVLab) And (k > 0)) Then
-					With _scatterPlot.Legend.VLab(k)
+					With _scatterPlot.Legend.ValueLabels2(k)
 						If e.NewValue = CheckState.Unchecked Then
 							.Show = 0
 							GetPanel50().Enabled = False
@@ -196,7 +196,7 @@ Namespace ZENDEZO
 				k = _sLabIndex(e.Index + 1)
 				' Same range rule, with the bound taken from NumSLab.
 				If ((k <= _scatterPlot.Legend.NumSLab) And (k > 0)) Then
-					With _scatterPlot.Legend.SLab(k)
+					With _scatterPlot.Legend.SymbolLabels(k)
 						If e.NewValue = CheckState.Unchecked Then
 							.Show = 0
 							GetPanel63().Enabled = False

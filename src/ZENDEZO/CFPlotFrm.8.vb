@@ -65,36 +65,36 @@ Partial Public NotInheritable Class CFPlotFrm
                         ' GroupOrder maps the list position to the group number, because the list
                         ' order can differ from the group numbering.
                         nGroup = _scatterPlot.Legend.GroupOrder(get_CheckedList4().SelectedIndex + 1)
-                        _scatterPlot.Legend.GLab(nGroup).TxT.Text = GetTextBox06().Text
+                        _scatterPlot.Legend.GroupLabels(nGroup).TxT.Text = GetTextBox06().Text
 
                     Case TextBoxOne().Name
 
-                        _scatterPlot.Legend.TLab(_groupIds(get_CheckedList1().SelectedIndex + 1)).CombiningText = TextBoxOne().Text
+                        _scatterPlot.Legend.TextLabels(_groupIds(get_CheckedList1().SelectedIndex + 1)).CombiningText = TextBoxOne().Text
 
                     Case GetTextBox1().Name
 
-                        _scatterPlot.Legend.VLab(_groupValues(get_CheckedList3().SelectedIndex + 1)).TxT.Text = GetTextBox1().Text
+                        _scatterPlot.Legend.ValueLabels2(_groupValues(get_CheckedList3().SelectedIndex + 1)).TxT.Text = GetTextBox1().Text
 
                     Case GetTextBox2().Name
 
-                        _scatterPlot.Legend.SLab(_sLabIndex(get_CheckedList2().SelectedIndex + 1)).TxT.Text = GetTextBox2().Text
+                        _scatterPlot.Legend.SymbolLabels(_sLabIndex(get_CheckedList2().SelectedIndex + 1)).TxT.Text = GetTextBox2().Text
 
                     Case get_TextBox1().Name
 
                         nGroup = _scatterPlot.Legend.GroupOrder(get_CheckedList4().SelectedIndex + 1)
-                        _scatterPlot.Legend.GLab(nGroup).Title.Text = get_TextBox1().Text
+                        _scatterPlot.Legend.GroupLabels(nGroup).Title.Text = get_TextBox1().Text
 
                     Case get_TextBox2().Name
 
-                        _scatterPlot.Legend.TLab(_groupIds(get_CheckedList1().SelectedIndex + 1)).Title.Text = get_TextBox2().Text
+                        _scatterPlot.Legend.TextLabels(_groupIds(get_CheckedList1().SelectedIndex + 1)).Title.Text = get_TextBox2().Text
 
                     Case get_TextBox3().Name
 
-                        _scatterPlot.Legend.VLab(_groupValues(get_CheckedList3().SelectedIndex + 1)).Title.Text = get_TextBox3().Text
+                        _scatterPlot.Legend.ValueLabels2(_groupValues(get_CheckedList3().SelectedIndex + 1)).Title.Text = get_TextBox3().Text
 
                     Case get_TextBox4().Name
 
-                        _scatterPlot.Legend.SLab(_sLabIndex(get_CheckedList2().SelectedIndex + 1)).Title.Text = get_TextBox4().Text
+                        _scatterPlot.Legend.SymbolLabels(_sLabIndex(get_CheckedList2().SelectedIndex + 1)).Title.Text = get_TextBox4().Text
 
                     Case Else
                         ' Any other box stores nothing and only refreshes the group label list.

@@ -106,17 +106,17 @@ Partial Public NotInheritable Class CFPlotFrm
                 Case SpinBoxEight().Name
                     ' Entry 0 is edited by its own spin, separately from the entries picked
                     ' through a list selection.
-                    With _scatterPlot.Legend.SLab(0)
+                    With _scatterPlot.Legend.SymbolLabels(0)
                         .SymbolSize = CInt(SpinBoxEight().Value)
                     End With
                 Case SpinBoxSeven().Name
                     ' _sLabIndex turns the list position (plus one) into the SLab index, so list
                     ' order and SLab order may differ.
-                    With _scatterPlot.Legend.SLab(_sLabIndex(get_CheckedList2().SelectedIndex + 1))
+                    With _scatterPlot.Legend.SymbolLabels(_sLabIndex(get_CheckedList2().SelectedIndex + 1))
                         .SymbolSize = CInt(SpinBoxSeven().Value)
                     End With
                 Case GetSpinBox04().Name
-                    With _scatterPlot.Legend.GLab(0)
+                    With _scatterPlot.Legend.GroupLabels(0)
                         .SymbolSize = CInt(GetSpinBox04().Value)
                     End With
                 Case get_MaximumSpinBox2().Name
@@ -124,59 +124,59 @@ Partial Public NotInheritable Class CFPlotFrm
                     ' GroupOrder maps the displayed position to the GLab index, so the list can be
                     ' reordered without moving the stored labels.
                     K = _scatterPlot.Legend.GroupOrder(get_CheckedList4().SelectedIndex + 1)
-                    With _scatterPlot.Legend.GLab(K)
+                    With _scatterPlot.Legend.GroupLabels(K)
                         .SymbolSize = CInt(get_MaximumSpinBox2().Value)
                     End With
                 Case SpinBoxTen().Name
                     Dim K As Integer
                     K = _scatterPlot.Legend.GroupOrder(get_CheckedList4().SelectedIndex + 1)
-                    With _scatterPlot.Legend.GLab(K)
+                    With _scatterPlot.Legend.GroupLabels(K)
                         .VerticalSpace = CInt(SpinBoxTen().Value)
                     End With
                 Case get_SpinBox1().Name
                     ' _groupIds maps the list position to the TLab index, just as _groupValues
                     ' does for VLab.
-                    With _scatterPlot.Legend.TLab(_groupIds(get_CheckedList1().SelectedIndex + 1))
+                    With _scatterPlot.Legend.TextLabels(_groupIds(get_CheckedList1().SelectedIndex + 1))
                         .VerticalSpace = CInt(get_SpinBox1().Value)
                     End With
                 Case get_SpinBox2().Name
-                    With _scatterPlot.Legend.VLab(_groupValues(get_CheckedList3().SelectedIndex + 1))
+                    With _scatterPlot.Legend.ValueLabels2(_groupValues(get_CheckedList3().SelectedIndex + 1))
                         .VerticalSpace = CInt(get_SpinBox2().Value)
                     End With
                 Case get_SpinBox3().Name
-                    With _scatterPlot.Legend.SLab(_sLabIndex(get_CheckedList2().SelectedIndex + 1))
+                    With _scatterPlot.Legend.SymbolLabels(_sLabIndex(get_CheckedList2().SelectedIndex + 1))
                         .VerticalSpace = CInt(get_SpinBox3().Value)
                     End With
                 Case GetSpinBox20().Name
-                    With _scatterPlot.Legend.TLab(0)
+                    With _scatterPlot.Legend.TextLabels(0)
                         .Width = CInt(GetSpinBox20().Value)
                     End With
                 Case GetSpinBox12().Name
-                    With _scatterPlot.Legend.TLab(_groupIds(get_CheckedList1().SelectedIndex + 1))
+                    With _scatterPlot.Legend.TextLabels(_groupIds(get_CheckedList1().SelectedIndex + 1))
                         .Width = CInt(GetSpinBox12().Value)
                     End With
                 Case GetSpinBox18().Name
-                    With _scatterPlot.Legend.TLab(0)
+                    With _scatterPlot.Legend.TextLabels(0)
                         .Length = CInt(GetSpinBox18().Value)
                     End With
                 Case GetSpinBox15().Name
-                    With _scatterPlot.Legend.TLab(_groupIds(get_CheckedList1().SelectedIndex + 1))
+                    With _scatterPlot.Legend.TextLabels(_groupIds(get_CheckedList1().SelectedIndex + 1))
                         .Length = CInt(GetSpinBox15().Value)
                     End With
                 Case GetSpinBox2().Name
-                    With _scatterPlot.Legend.VLab(0)
+                    With _scatterPlot.Legend.ValueLabels2(0)
                         .Width = CInt(GetSpinBox2().Value)
                     End With
                 Case GetSpinBox54().Name
-                    With _scatterPlot.Legend.VLab(_groupValues(get_CheckedList3().SelectedIndex + 1))
+                    With _scatterPlot.Legend.ValueLabels2(_groupValues(get_CheckedList3().SelectedIndex + 1))
                         .Width = CInt(GetSpinBox54().Value)
                     End With
                 Case GetSpinBox3().Name
-                    With _scatterPlot.Legend.VLab(0)
+                    With _scatterPlot.Legend.ValueLabels2(0)
                         .Length = CInt(GetSpinBox3().Value)
                     End With
                 Case GetSpinBox52().Name
-                    With _scatterPlot.Legend.VLab(_groupValues(get_CheckedList3().SelectedIndex + 1))
+                    With _scatterPlot.Legend.ValueLabels2(_groupValues(get_CheckedList3().SelectedIndex + 1))
                         .Length = CInt(GetSpinBox52().Value)
                     End With
                 Case GetSpinSlot28().Name

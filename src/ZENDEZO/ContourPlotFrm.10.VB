@@ -79,49 +79,49 @@ Partial Public NotInheritable Class ContourPlotFrm
 					ContourPlot.Legend.ShiftH = CInt(GetSpinBox01.Value)
 
 				Case SpinBox01.Name
-					ContourPlot.Legend.SLab(0).SymbolSize = CInt(SpinBox01.Value)
+					ContourPlot.Legend.SymbolLabels(0).SymbolSize = CInt(SpinBox01.Value)
 
 				Case GetSpinBox11.Name
-					ContourPlot.Legend.SLab(_sLabOrder(CheckedList01.SelectedIndex + 1)).SymbolSize = CInt(GetSpinBox11.Value)
+					ContourPlot.Legend.SymbolLabels(_sLabOrder(CheckedList01.SelectedIndex + 1)).SymbolSize = CInt(GetSpinBox11.Value)
 
 				Case GetSpinBoxOne.Name
-					ContourPlot.Legend.GLab(0).Width = CInt(GetSpinBoxOne.Value)
+					ContourPlot.Legend.GroupLabels(0).Width = CInt(GetSpinBoxOne.Value)
 
 				Case get_ContourSpinBox01.Name
-					ContourPlot.Legend.GLab(0).Length = CInt(get_ContourSpinBox01.Value)
+					ContourPlot.Legend.GroupLabels(0).Length = CInt(get_ContourSpinBox01.Value)
 
 				Case GetSpinBoxTwo.Name
 					i = ContourPlot.Legend.GroupOrder(CheckedList03.SelectedIndex + 1)
-					ContourPlot.Legend.GLab(i).Width = CInt(GetSpinBoxTwo.Value)
+					ContourPlot.Legend.GroupLabels(i).Width = CInt(GetSpinBoxTwo.Value)
 
 				Case GetSpinBoxThree.Name
 					i = ContourPlot.Legend.GroupOrder(CheckedList03.SelectedIndex + 1)
-					ContourPlot.Legend.GLab(i).Length = CInt(GetSpinBoxThree.Value)
+					ContourPlot.Legend.GroupLabels(i).Length = CInt(GetSpinBoxThree.Value)
 
 				Case SpinBox03.Name
 					i = ContourPlot.Legend.GroupOrder(CheckedList03.SelectedIndex + 1)
-					ContourPlot.Legend.GLab(i).VerticalSpace = CInt(SpinBox03.Value)
+					ContourPlot.Legend.GroupLabels(i).VerticalSpace = CInt(SpinBox03.Value)
 
 				Case GetSpinBoxFour.Name
-					ContourPlot.Legend.TLab(0).SymbolSize = CInt(GetSpinBoxFour.Value)
+					ContourPlot.Legend.TextLabels(0).SymbolSize = CInt(GetSpinBoxFour.Value)
 
 				Case SpinBox04.Name
-					ContourPlot.Legend.VLab(_vLabOrder(CheckedList02.SelectedIndex + 1)).VerticalSpace = CInt(SpinBox04.Value)
+					ContourPlot.Legend.ValueLabels2(_vLabOrder(CheckedList02.SelectedIndex + 1)).VerticalSpace = CInt(SpinBox04.Value)
 
 				Case SpinBox05.Name
-					ContourPlot.Legend.SLab(_sLabOrder(CheckedList01.SelectedIndex + 1)).VerticalSpace = CInt(SpinBox05.Value)
+					ContourPlot.Legend.SymbolLabels(_sLabOrder(CheckedList01.SelectedIndex + 1)).VerticalSpace = CInt(SpinBox05.Value)
 
 				Case get_ContourSpinBox04.Name
-					ContourPlot.Legend.VLab(0).Width = CInt(get_ContourSpinBox04.Value)
+					ContourPlot.Legend.ValueLabels2(0).Width = CInt(get_ContourSpinBox04.Value)
 
 				Case get_ContourSpinBox03.Name
-					ContourPlot.Legend.VLab(_vLabOrder(CheckedList02.SelectedIndex + 1)).Width = CInt(get_ContourSpinBox03.Value)
+					ContourPlot.Legend.ValueLabels2(_vLabOrder(CheckedList02.SelectedIndex + 1)).Width = CInt(get_ContourSpinBox03.Value)
 
 				Case get_ContourSpinBox05.Name
-					ContourPlot.Legend.VLab(0).Length = CInt(get_ContourSpinBox05.Value)
+					ContourPlot.Legend.ValueLabels2(0).Length = CInt(get_ContourSpinBox05.Value)
 
 				Case get_ContourSpinBox02.Name
-					ContourPlot.Legend.VLab(_vLabOrder(CheckedList02.SelectedIndex + 1)).Length = CInt(get_ContourSpinBox02.Value)
+					ContourPlot.Legend.ValueLabels2(_vLabOrder(CheckedList02.SelectedIndex + 1)).Length = CInt(get_ContourSpinBox02.Value)
 
 				Case GetSpinBox12.Name
 					ContourPlot.PlotData.Margin(2) = CInt(GetSpinBox12.Value)

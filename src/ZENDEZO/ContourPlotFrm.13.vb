@@ -125,7 +125,7 @@ Partial Public NotInheritable Class ContourPlotFrm
         ' Needs a selected item. With SelectedIndex at -1, GetItemChecked throws
         ' ArgumentOutOfRangeException.
         Dim tmpChk As Boolean = CheckedList03.GetItemChecked(CheckedList03.SelectedIndex)
-        With ContourPlot.Legend.GLab(tmp)
+        With ContourPlot.Legend.GroupLabels(tmp)
             ' Selecting an item also writes the list's check state back into the model's Show
             ' flag, so loading commits the check.
             If tmpChk = False Then
@@ -238,7 +238,7 @@ Partial Public NotInheritable Class ContourPlotFrm
         Dim tmp As Integer = _vLabOrder(ind + 1)
         ' An order entry of 0 or above NumVLab leaves every control as it was, with no error.
         If tmp <= ContourPlot.Legend.NumVLab And tmp > 0 Then
-            With ContourPlot.Legend.VLab(tmp)
+            With ContourPlot.Legend.ValueLabels2(tmp)
                 ' Unlike the group and symbol loaders, this reads Show from the model and does not
                 ' write the check state back.
                 If .Show = 0 Then
@@ -298,7 +298,7 @@ Partial Public NotInheritable Class ContourPlotFrm
         Dim tmp As Integer = _sLabOrder(ind + 1)
         Dim tmpp As LegendStructures.LegendGroupType()
         If tmp <= ContourPlot.Legend.NumSLab And tmp > 0 Then
-            tmpp = ContourPlot.Legend.SLab
+            tmpp = ContourPlot.Legend.SymbolLabels
             With tmpp(tmp)
                 If IsChecked = False Then
                     .Show = 0

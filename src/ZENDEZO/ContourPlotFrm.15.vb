@@ -269,7 +269,7 @@ Partial Public NotInheritable Class ContourPlotFrm
         ' Entry 0 of GLab feeds the shared length and width controls, and entry 1 feeds the
         ' per-item custom controls further down. VLab and SLab follow the same split between index
         ' 0 and index 1.
-        BindSpinBox(ContourSpinBox01, ContourPlot.Legend.GLab(0).Length)
+        BindSpinBox(ContourSpinBox01, ContourPlot.Legend.GroupLabels(0).Length)
         Dim widthSourceItems As String = StringTable.ReadString(138879)
         BindComboBoxIndex(ComboBox32, widthSourceItems, ContourPlot.Legend.GLabWidthSource)
         ' A width source of 0 locks the custom-width panel, and any nonzero value unlocks it.
@@ -278,7 +278,7 @@ Partial Public NotInheritable Class ContourPlotFrm
         Else
             PanelTwo2.Enabled = True
         End If
-        BindSpinBox(SpinBoxOne, ContourPlot.Legend.GLab(0).Width)
+        BindSpinBox(SpinBoxOne, ContourPlot.Legend.GroupLabels(0).Width)
 
         If Not _initialized Then
             AddHandler CheckedList03.SelectedIndexChanged, AddressOf LoadLegendGroupSettings
@@ -291,30 +291,30 @@ Partial Public NotInheritable Class ContourPlotFrm
         BindButton(ButtonC)
         BindButton(ButtonB)
 
-        BindCheckBox(ContourCheckBox01, ContourTextBox01, ContourPlot.Legend.GLab(1).CustomLabel)
-        BindCheckBox(ContourCheckBox02, GroupButton13, ContourPlot.Legend.GLab(1).CustomFont)
-        BindCheckBox(ContourCheckBox03, ContourButton02, ContourPlot.Legend.GLab(1).CustomLayout)
-        BindCheckBox(CheckBoxOne, SpinBoxTwo, ContourPlot.Legend.GLab(1).CustomWidth)
-        BindCheckBox(CheckBoxTwo, SpinBoxThree, ContourPlot.Legend.GLab(1).CustomLength)
-        BindCheckBox(GroupCheckBox02, ContourPlot.Legend.GLab(1).NewColumn)
-        BindCheckBox(GroupCheckBox05, GroupSpinBox03, ContourPlot.Legend.GLab(1).ShowVertSpace)
-        BindCheckBox(GroupCheckBox08, Panel04, ContourPlot.Legend.GLab(1).CustomTitle)
+        BindCheckBox(ContourCheckBox01, ContourTextBox01, ContourPlot.Legend.GroupLabels(1).CustomLabel)
+        BindCheckBox(ContourCheckBox02, GroupButton13, ContourPlot.Legend.GroupLabels(1).CustomFont)
+        BindCheckBox(ContourCheckBox03, ContourButton02, ContourPlot.Legend.GroupLabels(1).CustomLayout)
+        BindCheckBox(CheckBoxOne, SpinBoxTwo, ContourPlot.Legend.GroupLabels(1).CustomWidth)
+        BindCheckBox(CheckBoxTwo, SpinBoxThree, ContourPlot.Legend.GroupLabels(1).CustomLength)
+        BindCheckBox(GroupCheckBox02, ContourPlot.Legend.GroupLabels(1).NewColumn)
+        BindCheckBox(GroupCheckBox05, GroupSpinBox03, ContourPlot.Legend.GroupLabels(1).ShowVertSpace)
+        BindCheckBox(GroupCheckBox08, Panel04, ContourPlot.Legend.GroupLabels(1).CustomTitle)
 
-        SetTextBoxValue(1, ContourTextBox01, ContourPlot.Legend.GLab(1).TxT.Text)
+        SetTextBoxValue(1, ContourTextBox01, ContourPlot.Legend.GroupLabels(1).TxT.Text)
         BindButton(GroupButton13)
         BindButton(ContourButton02)
-        BindSpinBox(SpinBoxTwo, ContourPlot.Legend.GLab(1).Width)
-        BindSpinBox(SpinBoxThree, ContourPlot.Legend.GLab(1).Length)
-        BindSpinBox(GroupSpinBox03, ContourPlot.Legend.GLab(1).VerticalSpace)
-        SetTextBoxValue(1, TextBox01, ContourPlot.Legend.GLab(1).Title.Text)
+        BindSpinBox(SpinBoxTwo, ContourPlot.Legend.GroupLabels(1).Width)
+        BindSpinBox(SpinBoxThree, ContourPlot.Legend.GroupLabels(1).Length)
+        BindSpinBox(GroupSpinBox03, ContourPlot.Legend.GroupLabels(1).VerticalSpace)
+        SetTextBoxValue(1, TextBox01, ContourPlot.Legend.GroupLabels(1).Title.Text)
 
         BindButton(GroupButton04)
         BindButton(GroupButton03)
 
         'Legend Title
-        BindCheckBox(CheckBoxThree2, PanelSix, PanelFour2, ContourPlot.Legend.TLab(0).Show)
+        BindCheckBox(CheckBoxThree2, PanelSix, PanelFour2, ContourPlot.Legend.TextLabels(0).Show)
         Dim legendTitleItems As String = StringTable.ReadString(138924)
-        BindComboBoxText(ComboBoxNCSlot02, legendTitleItems, ContourPlot.Legend.TLab(0).TxT.Text)
+        BindComboBoxText(ComboBoxNCSlot02, legendTitleItems, ContourPlot.Legend.TextLabels(0).TxT.Text)
         BindButton(ButtonSeven2)
         BindButton(ButtonSix2)
         Dim titleColorItems As String = StringTable.ReadString(138991)
@@ -323,7 +323,7 @@ Partial Public NotInheritable Class ContourPlotFrm
         Dim titleSquareItems As String = StringTable.ReadString(60753)
         Dim titleSymbolSizeItems As String = StringTable.ReadString(139036)
         BindComboBoxIndex(ComboBoxOne, titleSymbolSizeItems, ContourPlot.Legend.TLabUseActualSymSize)
-        BindSpinBox(SpinBoxFour, ContourPlot.Legend.TLab(0).SymbolSize)
+        BindSpinBox(SpinBoxFour, ContourPlot.Legend.TextLabels(0).SymbolSize)
         BindComboBoxIndex(ComboBoxTwo, titleSquareItems, ContourPlot.Legend.TLabDisplayAsSquares)
 
         BindButton(ContourButton05)
@@ -344,8 +344,8 @@ Partial Public NotInheritable Class ContourPlotFrm
             ContourPanel11.Enabled = True
         End If
 
-        BindSpinBox(ContourSpinBox04, ContourPlot.Legend.VLab(0).Width)
-        BindSpinBox(ContourSpinBox05, ContourPlot.Legend.VLab(0).Length)
+        BindSpinBox(ContourSpinBox04, ContourPlot.Legend.ValueLabels2(0).Width)
+        BindSpinBox(ContourSpinBox05, ContourPlot.Legend.ValueLabels2(0).Length)
         If Not _initialized Then
             AddHandler CheckedList02.SelectedIndexChanged, AddressOf LoadVerticalLabelSettings
             AddHandler CheckedList02.ItemCheck, AddressOf OnItemCheckChanged
@@ -354,28 +354,28 @@ Partial Public NotInheritable Class ContourPlotFrm
         PopulateLegendLabelList(0)
 
         ContourPanel09.Enabled = False
-        SetTextBoxValue(1, TextBox1, ContourPlot.Legend.VLab(1).TxT.Text)
-        BindCheckBox(ContourCheckBox07, ContourButton09, ContourPlot.Legend.VLab(1).CustomFont)
-        BindCheckBox(ContourCheckBox06, ContourButton08, ContourPlot.Legend.VLab(1).CustomLayout)
+        SetTextBoxValue(1, TextBox1, ContourPlot.Legend.ValueLabels2(1).TxT.Text)
+        BindCheckBox(ContourCheckBox07, ContourButton09, ContourPlot.Legend.ValueLabels2(1).CustomFont)
+        BindCheckBox(ContourCheckBox06, ContourButton08, ContourPlot.Legend.ValueLabels2(1).CustomLayout)
 
-        BindCheckBox(ContourCheckBox05, ContourSpinBox03, ContourPlot.Legend.VLab(1).CustomWidth)
-        BindCheckBox(ContourCheckBox04, ContourSpinBox02, ContourPlot.Legend.VLab(1).CustomLength)
+        BindCheckBox(ContourCheckBox05, ContourSpinBox03, ContourPlot.Legend.ValueLabels2(1).CustomWidth)
+        BindCheckBox(ContourCheckBox04, ContourSpinBox02, ContourPlot.Legend.ValueLabels2(1).CustomLength)
 
-        BindCheckBox(CheckBox4, ContourPlot.Legend.VLab(1).NewColumn)
+        BindCheckBox(CheckBox4, ContourPlot.Legend.ValueLabels2(1).NewColumn)
 
-        BindCheckBox(VariableCheckBox06, VariableSpinBox04, ContourPlot.Legend.VLab(1).ShowVertSpace)
+        BindCheckBox(VariableCheckBox06, VariableSpinBox04, ContourPlot.Legend.ValueLabels2(1).ShowVertSpace)
 
-        BindCheckBox(VariableCheckBox09, Panel05, ContourPlot.Legend.VLab(1).CustomTitle)
+        BindCheckBox(VariableCheckBox09, Panel05, ContourPlot.Legend.ValueLabels2(1).CustomTitle)
 
         'Subset Label
         BindButton(ContourButton09)
         BindButton(ContourButton08)
 
-        BindSpinBox(ContourSpinBox03, ContourPlot.Legend.VLab(1).Width)
-        BindSpinBox(ContourSpinBox02, ContourPlot.Legend.VLab(1).Length)
-        BindSpinBox(VariableSpinBox04, ContourPlot.Legend.VLab(1).VerticalSpace)
+        BindSpinBox(ContourSpinBox03, ContourPlot.Legend.ValueLabels2(1).Width)
+        BindSpinBox(ContourSpinBox02, ContourPlot.Legend.ValueLabels2(1).Length)
+        BindSpinBox(VariableSpinBox04, ContourPlot.Legend.ValueLabels2(1).VerticalSpace)
 
-        SetTextBoxValue(1, TextBox02, ContourPlot.Legend.VLab(1).Title.Text)
+        SetTextBoxValue(1, TextBox02, ContourPlot.Legend.ValueLabels2(1).Title.Text)
         BindButton(VariableButton06)
         BindButton(VariableButton05)
         BindButton(ContourButton07)
@@ -388,7 +388,7 @@ Partial Public NotInheritable Class ContourPlotFrm
         Dim symbolSquareItems As String = StringTable.ReadString(60919)
         Dim symbolSizeItems As String = StringTable.ReadString(139036)
         BindComboBoxIndex(SymbolComboBox02, symbolSizeItems, ContourPlot.Legend.SLabUseActualSymSize)
-        BindSpinBox(SymbolSpinBox01, ContourPlot.Legend.SLab(0).SymbolSize)
+        BindSpinBox(SymbolSpinBox01, ContourPlot.Legend.SymbolLabels(0).SymbolSize)
         BindComboBoxIndex(SymbolComboBox01, symbolSquareItems, ContourPlot.Legend.SLabDisplayAsSquares)
         If Not _initialized Then
             AddHandler CheckedList01.SelectedIndexChanged, AddressOf LoadSymbolLabelSettings
@@ -400,23 +400,23 @@ Partial Public NotInheritable Class ContourPlotFrm
         Panel24.Enabled = False
 
         'Subset Label
-        SetTextBoxValue(1, TextBox2, ContourPlot.Legend.SLab(1).TxT.Text)
-        BindCheckBox(SymbolCheckBox22, Button24, ContourPlot.Legend.SLab(1).CustomFont)
-        BindCheckBox(SymbolCheckBox12, SymbolButton12, ContourPlot.Legend.SLab(1).CustomLayout)
+        SetTextBoxValue(1, TextBox2, ContourPlot.Legend.SymbolLabels(1).TxT.Text)
+        BindCheckBox(SymbolCheckBox22, Button24, ContourPlot.Legend.SymbolLabels(1).CustomFont)
+        BindCheckBox(SymbolCheckBox12, SymbolButton12, ContourPlot.Legend.SymbolLabels(1).CustomLayout)
 
-        BindCheckBox(SymbolCheckBox01, Panel82, ContourPlot.Legend.SLab(1).CustomSize)
+        BindCheckBox(SymbolCheckBox01, Panel82, ContourPlot.Legend.SymbolLabels(1).CustomSize)
 
-        BindCheckBox(CheckBox5, ContourPlot.Legend.SLab(1).NewColumn)
+        BindCheckBox(CheckBox5, ContourPlot.Legend.SymbolLabels(1).NewColumn)
 
-        BindCheckBox(SymbolCheckBox07, SymbolSpinBox05, ContourPlot.Legend.SLab(1).ShowVertSpace)
+        BindCheckBox(SymbolCheckBox07, SymbolSpinBox05, ContourPlot.Legend.SymbolLabels(1).ShowVertSpace)
 
-        BindCheckBox(SymbolCheckBox10, Panel06, ContourPlot.Legend.SLab(1).CustomTitle)
+        BindCheckBox(SymbolCheckBox10, Panel06, ContourPlot.Legend.SymbolLabels(1).CustomTitle)
 
         BindButton(Button24)
         BindButton(SymbolButton12)
-        BindSpinBox(SymbolSpinBox11, ContourPlot.Legend.SLab(1).SymbolSize)
-        BindSpinBox(SymbolSpinBox05, ContourPlot.Legend.SLab(1).VerticalSpace)
-        SetTextBoxValue(1, TextBox03, ContourPlot.Legend.SLab(1).Title.Text)
+        BindSpinBox(SymbolSpinBox11, ContourPlot.Legend.SymbolLabels(1).SymbolSize)
+        BindSpinBox(SymbolSpinBox05, ContourPlot.Legend.SymbolLabels(1).VerticalSpace)
+        SetTextBoxValue(1, TextBox03, ContourPlot.Legend.SymbolLabels(1).Title.Text)
         BindButton(SymbolButton08)
         BindButton(SymbolButton07)
 

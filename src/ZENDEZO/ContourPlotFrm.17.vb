@@ -131,7 +131,7 @@ Partial Public NotInheritable Class ContourPlotFrm
 			If ContourPlot.Line(I).Active = 1 Then
 				TempVariable = TempVariable + 1
 				_vLabOrder(TempVariable) = I ' Had to do this for when the user changes a trace in the ContourPlot to hidden while its second Axis Legend is showing.
-				If ContourPlot.Legend.VLab(I).Show = 0 Then
+				If ContourPlot.Legend.ValueLabels2(I).Show = 0 Then
 					Check = False
 				Else
 					Check = True
@@ -145,12 +145,12 @@ Partial Public NotInheritable Class ContourPlotFrm
 			TempVariable = TempVariable + 1
 			_vLabOrder(TempVariable) = I ' Had to do this for when the user changes a trace in the ContourPlot to hidden while its second Axis Legend is showing.
 
-			If ContourPlot.Legend.VLab(I).Show = 0 Then
+			If ContourPlot.Legend.ValueLabels2(I).Show = 0 Then
 				Check = False
 			Else
 				Check = True
 			End If
-			J = CheckedList02().Items.Add(ContourPlot.Legend.VLab(I).RefLineLabel, Check)
+			J = CheckedList02().Items.Add(ContourPlot.Legend.ValueLabels2(I).RefLineLabel, Check)
 		Next
 
 		' Nothing is selected when the list is empty, because index 0 would be out of range.
@@ -190,7 +190,7 @@ Partial Public NotInheritable Class ContourPlotFrm
 		' Items follow GroupOrder, and the number in each label is the group number, not the list
 		' position.
 		For I = 1 To ContourPlot.Legend.NumGLab
-			If ContourPlot.Legend.GLab(ContourPlot.Legend.GroupOrder(I)).Show = 0 Then
+			If ContourPlot.Legend.GroupLabels(ContourPlot.Legend.GroupOrder(I)).Show = 0 Then
 				Check = False
 			Else
 				Check = True
@@ -266,7 +266,7 @@ Partial Public NotInheritable Class ContourPlotFrm
 				ICount = ICount + 1
 				_sLabOrder(ICount) = I
 
-				If ContourPlot.Legend.SLab(I).Show = 0 Then
+				If ContourPlot.Legend.SymbolLabels(I).Show = 0 Then
 					Check = False
 				Else
 					Check = True

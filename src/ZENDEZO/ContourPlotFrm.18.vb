@@ -236,7 +236,7 @@ Partial Public NotInheritable Class ContourPlotFrm
         ContourPlot.Legend.NumSLab = ContourPlot.ExtraSymbols.NumRefs
         ' Preserve keeps the existing labels. The array ends at index NumRefs, which matches
         ' NumSLab.
-        ReDim Preserve ContourPlot.Legend.SLab(ContourPlot.ExtraSymbols.NumRefs)
+        ReDim Preserve ContourPlot.Legend.SymbolLabels(ContourPlot.ExtraSymbols.NumRefs)
         Call PopulateRefSymbolList(SymbolType)
 
     End Sub
@@ -283,16 +283,16 @@ Partial Public NotInheritable Class ContourPlotFrm
         Dim VLabTemp(MaxRef) As LegendGroupType
         For II = 0 To ContourPlot.Legend.NumVLab
 
-            VLabTemp(II) = CType(ContourPlot.Legend.VLab(II).Clone(), LegendGroupType)
+            VLabTemp(II) = CType(ContourPlot.Legend.ValueLabels2(II).Clone(), LegendGroupType)
         Next
 
         'Find number of variables stored
         ContourPlot.Legend.NumVLab = ContourPlot.NumLines + ContourPlot.NumExtraLines
-        ReDim ContourPlot.Legend.VLab(ContourPlot.Legend.NumVLab)
+        ReDim ContourPlot.Legend.ValueLabels2(ContourPlot.Legend.NumVLab)
 
         'Copy into legend structure
         For II = 0 To ContourPlot.NumLines
-            ContourPlot.Legend.VLab(II) = CType(VLabTemp(II).Clone(), LegendGroupType)
+            ContourPlot.Legend.ValueLabels2(II) = CType(VLabTemp(II).Clone(), LegendGroupType)
         Next II
 
         'Now need to take care of additional reflines
@@ -314,10 +314,10 @@ Partial Public NotInheritable Class ContourPlotFrm
 
             VLabIndex = VLabIndex + 1
             If MultiRefStored > 0 Then
-                ContourPlot.Legend.VLab(VLabIndex) = CType(VLabTemp(MultiRefStored).Clone(), LegendGroupType)
+                ContourPlot.Legend.ValueLabels2(VLabIndex) = CType(VLabTemp(MultiRefStored).Clone(), LegendGroupType)
             Else
                 ' A reference line with no stored label gets default settings, with Show set to 0.
-                With ContourPlot.Legend.VLab(VLabIndex)
+                With ContourPlot.Legend.ValueLabels2(VLabIndex)
                     .TxT.SetText(1, Lab)
                     .TxT.SetTranslate(1)
                     .Title.SetText(1, StringTable.ReadString(50523))

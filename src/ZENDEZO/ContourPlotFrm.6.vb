@@ -253,80 +253,80 @@ Partial Public NotInheritable Class ContourPlotFrm
                     ' With no row selected, SelectedIndex is -1 and element 0 is read. The edited
                     ' label therefore follows the list selection at the moment of the click.
                     Dim iCurr As Integer = ContourPlot.Legend.GroupOrder(CheckedList03.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox02, ContourPlot.Legend.GLab(iCurr).NewColumn)
+                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox02, ContourPlot.Legend.GroupLabels(iCurr).NewColumn)
                 Case CheckBox4.Name
                     ' Same 1-based mapping as the group labels, but through _vLabOrder and
                     ' CheckedList02. SelectedIndex 0 edits VLab(_vLabOrder(1)).
                     Dim jCurr As Integer = _vLabOrder(CheckedList02.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox4, ContourPlot.Legend.VLab(jCurr).NewColumn)
+                    Reporting.PlotRenderer3.BindCheckState(CheckBox4, ContourPlot.Legend.ValueLabels2(jCurr).NewColumn)
                 Case CheckBox5.Name
                     ' Same 1-based mapping through _sLabOrder and CheckedList01. With no row
                     ' selected, element 0 of _sLabOrder is used.
                     Dim kCurr As Integer = _sLabOrder(CheckedList01.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox5, ContourPlot.Legend.SLab(kCurr).NewColumn)
+                    Reporting.PlotRenderer3.BindCheckState(CheckBox5, ContourPlot.Legend.SymbolLabels(kCurr).NewColumn)
                 Case LegendCheckBox05.Name
                     ' Recomputed in each case rather than shared, because only one Case runs per
                     ' event and each reads the list selection current at that moment.
                     Dim iCurr As Integer = ContourPlot.Legend.GroupOrder(CheckedList03.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox05, SpinBox03, ContourPlot.Legend.GLab(iCurr).ShowVertSpace)
+                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox05, SpinBox03, ContourPlot.Legend.GroupLabels(iCurr).ShowVertSpace)
                 Case LegendCheckBox06.Name
                     Dim jCurr As Integer = _vLabOrder(CheckedList02.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox06, SpinBox04, ContourPlot.Legend.VLab(jCurr).ShowVertSpace)
+                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox06, SpinBox04, ContourPlot.Legend.ValueLabels2(jCurr).ShowVertSpace)
                 Case LegendCheckBox07.Name
                     Dim kCurr As Integer = _sLabOrder(CheckedList01.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox07, SpinBox05, ContourPlot.Legend.SLab(kCurr).ShowVertSpace)
+                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox07, SpinBox05, ContourPlot.Legend.SymbolLabels(kCurr).ShowVertSpace)
                 Case LegendCheckBox08.Name
                     Dim iCurr As Integer = ContourPlot.Legend.GroupOrder(CheckedList03.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox08, Panel04, ContourPlot.Legend.GLab(iCurr).CustomTitle)
+                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox08, Panel04, ContourPlot.Legend.GroupLabels(iCurr).CustomTitle)
                 Case LegendCheckBox09.Name
                     Dim jCurr As Integer = _vLabOrder(CheckedList02.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox09, Panel05, ContourPlot.Legend.VLab(jCurr).CustomTitle)
+                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox09, Panel05, ContourPlot.Legend.ValueLabels2(jCurr).CustomTitle)
                 Case LegendCheckBox10.Name
                     Dim kCurr As Integer = _sLabOrder(CheckedList01.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox10, Panel06, ContourPlot.Legend.SLab(kCurr).CustomTitle)
+                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox10, Panel06, ContourPlot.Legend.SymbolLabels(kCurr).CustomTitle)
                 Case CheckBox6.Name
                     ' The three-argument form ties two dependent controls to one checkbox, here
                     ' Panel72 and Panel03 for the legend group display.
                     Reporting.PlotRenderer3.BindCheckState(CheckBox6, Panel72, Panel03, ContourPlot.Legend.ShowGroups)
                 Case ContourCheckBox02.Name
                     Dim iCurr As Integer = ContourPlot.Legend.GroupOrder(CheckedList03.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(ContourCheckBox02, Button13, ContourPlot.Legend.GLab(iCurr).CustomFont)
+                    Reporting.PlotRenderer3.BindCheckState(ContourCheckBox02, Button13, ContourPlot.Legend.GroupLabels(iCurr).CustomFont)
                 Case ContourCheckBox01.Name
                     Dim iCurr As Integer = ContourPlot.Legend.GroupOrder(CheckedList03.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(ContourCheckBox01, ContourTextBox01, ContourPlot.Legend.GLab(iCurr).CustomLabel)
+                    Reporting.PlotRenderer3.BindCheckState(ContourCheckBox01, ContourTextBox01, ContourPlot.Legend.GroupLabels(iCurr).CustomLabel)
                 Case ContourCheckBox03.Name
                     Dim iCurr As Integer = ContourPlot.Legend.GroupOrder(CheckedList03.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(ContourCheckBox03, ContourButton02, ContourPlot.Legend.GLab(iCurr).CustomLayout)
+                    Reporting.PlotRenderer3.BindCheckState(ContourCheckBox03, ContourButton02, ContourPlot.Legend.GroupLabels(iCurr).CustomLayout)
                 Case CheckBoxOne.Name
                     Dim iCurr As Integer = ContourPlot.Legend.GroupOrder(CheckedList03.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(CheckBoxOne, SpinBoxTwo, ContourPlot.Legend.GLab(iCurr).CustomWidth)
+                    Reporting.PlotRenderer3.BindCheckState(CheckBoxOne, SpinBoxTwo, ContourPlot.Legend.GroupLabels(iCurr).CustomWidth)
                 Case CheckBoxTwo.Name
                     Dim iCurr As Integer = ContourPlot.Legend.GroupOrder(CheckedList03.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(CheckBoxTwo, SpinBoxThree, ContourPlot.Legend.GLab(iCurr).CustomLength)
+                    Reporting.PlotRenderer3.BindCheckState(CheckBoxTwo, SpinBoxThree, ContourPlot.Legend.GroupLabels(iCurr).CustomLength)
                 Case CheckBoxThree2.Name
                     ' Only title label 0 is bound here. PanelSix and PanelFour2 both follow it.
-                    Reporting.PlotRenderer3.BindCheckState(CheckBoxThree2, PanelSix, PanelFour2, ContourPlot.Legend.TLab(0).Show)
+                    Reporting.PlotRenderer3.BindCheckState(CheckBoxThree2, PanelSix, PanelFour2, ContourPlot.Legend.TextLabels(0).Show)
                 Case ContourCheckBox07.Name
                     Dim jCurr As Integer = _vLabOrder(CheckedList02.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(ContourCheckBox07, ContourButton09, ContourPlot.Legend.VLab(jCurr).CustomFont)
+                    Reporting.PlotRenderer3.BindCheckState(ContourCheckBox07, ContourButton09, ContourPlot.Legend.ValueLabels2(jCurr).CustomFont)
                 Case ContourCheckBox06.Name
                     Dim jCurr As Integer = _vLabOrder(CheckedList02.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(ContourCheckBox06, ContourButton08, ContourPlot.Legend.VLab(jCurr).CustomLayout)
+                    Reporting.PlotRenderer3.BindCheckState(ContourCheckBox06, ContourButton08, ContourPlot.Legend.ValueLabels2(jCurr).CustomLayout)
                 Case ContourCheckBox05.Name
                     Dim jCurr As Integer = _vLabOrder(CheckedList02.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(ContourCheckBox05, ContourSpinBox03, ContourPlot.Legend.VLab(jCurr).CustomWidth)
+                    Reporting.PlotRenderer3.BindCheckState(ContourCheckBox05, ContourSpinBox03, ContourPlot.Legend.ValueLabels2(jCurr).CustomWidth)
                 Case ContourCheckBox04.Name
                     Dim jCurr As Integer = _vLabOrder(CheckedList02.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(ContourCheckBox04, ContourSpinBox02, ContourPlot.Legend.VLab(jCurr).CustomLength)
+                    Reporting.PlotRenderer3.BindCheckState(ContourCheckBox04, ContourSpinBox02, ContourPlot.Legend.ValueLabels2(jCurr).CustomLength)
                 Case LegendCheckBox22.Name
                     Dim kCurr As Integer = _sLabOrder(CheckedList01.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox22, Button24, ContourPlot.Legend.SLab(kCurr).CustomFont)
+                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox22, Button24, ContourPlot.Legend.SymbolLabels(kCurr).CustomFont)
                 Case LegendCheckBox12.Name
                     Dim kCurr As Integer = _sLabOrder(CheckedList01.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox12, Button12, ContourPlot.Legend.SLab(kCurr).CustomLayout)
+                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox12, Button12, ContourPlot.Legend.SymbolLabels(kCurr).CustomLayout)
                 Case LegendCheckBox01.Name
                     Dim kCurr As Integer = _sLabOrder(CheckedList01.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox01, Panel82, ContourPlot.Legend.SLab(kCurr).CustomSize)
+                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox01, Panel82, ContourPlot.Legend.SymbolLabels(kCurr).CustomSize)
 
                 Case CheckBox02.Name
                     ' The title checkboxes are not in index order. Title1 and Title2 of index 2

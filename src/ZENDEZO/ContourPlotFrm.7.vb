@@ -203,23 +203,23 @@ Partial Class ContourPlotFrm
             Case get_ContourButton01().Name
                 OperationCode = 18
                 cbutton2 = get_ContourButton01()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.GLab(0).TxT, StringTable.ReadString(49581), FormType)
+                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), FormType)
                 Call set_ContourButton01(DirectCast(cbutton2, ButtonNC))
             Case get_ContourButton03().Name
                 OperationCode = 19
-                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), ContourPlot.Legend.GLab(0).TxT, FormType)
+                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), ContourPlot.Legend.GroupLabels(0).TxT, FormType)
             Case get_ContourButton02().Name
                 OperationCode = 20
                 ' GroupOrder turns the checked-list row into a GLab index: row k reads
                 ' GroupOrder(k + 1). With no row selected, SelectedIndex is -1, so GroupOrder(0)
                 ' is read. GLab(0) has its own buttons above.
                 i = ContourPlot.Legend.GroupOrder(CheckedList03().SelectedIndex + 1)
-                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & i.ToString & StringTable.ReadString(49740), ContourPlot.Legend.GLab(i).TxT, FormType)
+                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & i.ToString & StringTable.ReadString(49740), ContourPlot.Legend.GroupLabels(i).TxT, FormType)
             Case GetButton13().Name
                 OperationCode = 21
                 j = ContourPlot.Legend.GroupOrder(CheckedList03().SelectedIndex + 1)
                 cbutton2 = GetButton13()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.GLab(j).TxT, StringTable.ReadString(49713) & j.ToString & StringTable.ReadString(49767), FormType)
+                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.GroupLabels(j).TxT, StringTable.ReadString(49713) & j.ToString & StringTable.ReadString(49767), FormType)
                 Call SetButton1(DirectCast(cbutton2, ButtonNC))
             Case GetButtonFive2().Name
                 OperationCode = 22
@@ -227,15 +227,15 @@ Partial Class ContourPlotFrm
             Case GetButtonSeven2().Name
                 OperationCode = 23
                 cbutton2 = GetButtonSeven2()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.TLab(0).TxT, StringTable.ReadString(137453), FormType)
+                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.TextLabels(0).TxT, StringTable.ReadString(137453), FormType)
                 Call SetButtonSeven2(DirectCast(cbutton2, ButtonNC))
             Case GetButtonSix2().Name
                 OperationCode = 24
-                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(137554), ContourPlot.Legend.TLab(0).TxT, FormType)
+                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(137554), ContourPlot.Legend.TextLabels(0).TxT, FormType)
             Case get_ContourButton05().Name
                 OperationCode = 26
                 cbutton2 = get_ContourButton05()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.VLab(0).TxT, StringTable.ReadString(49932), FormType)
+                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), FormType)
                 Call set_ContourButton05(DirectCast(cbutton2, ButtonNC))
             Case get_ContourButton09().Name
                 OperationCode = 27
@@ -243,19 +243,19 @@ Partial Class ContourPlotFrm
                 ' CheckedList02.
                 m = _vLabOrder(CheckedList02().SelectedIndex + 1)
                 cbutton2 = get_ContourButton09()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.VLab(m).TxT, StringTable.ReadString(50023) & m.ToString & StringTable.ReadString(49767), FormType)
+                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.ValueLabels2(m).TxT, StringTable.ReadString(50023) & m.ToString & StringTable.ReadString(49767), FormType)
                 Call set_ContourButton09(DirectCast(cbutton2, ButtonNC))
             Case get_ContourButton04().Name
                 OperationCode = 28
-                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), ContourPlot.Legend.VLab(0).TxT, FormType)
+                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), ContourPlot.Legend.ValueLabels2(0).TxT, FormType)
             Case get_ContourButton08().Name
                 OperationCode = 29
                 n = _vLabOrder(CheckedList02().SelectedIndex + 1)
-                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & n.ToString & StringTable.ReadString(49740), ContourPlot.Legend.VLab(n).TxT, FormType)
+                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & n.ToString & StringTable.ReadString(49740), ContourPlot.Legend.ValueLabels2(n).TxT, FormType)
             Case get_ContourButton07().Name
                 OperationCode = 30
                 cbutton2 = get_ContourButton07()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.SLab(0).TxT, StringTable.ReadString(50121), FormType)
+                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), FormType)
                 Call set_ContourButton07(DirectCast(cbutton2, ButtonNC))
             Case GetButton24().Name
                 OperationCode = 31
@@ -263,45 +263,45 @@ Partial Class ContourPlotFrm
                 ' CheckedList01.
                 o = _sLabOrder(CheckedList01().SelectedIndex + 1)
                 cbutton2 = GetButton24()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.SLab(o).TxT, StringTable.ReadString(50216) & o.ToString & StringTable.ReadString(49767), FormType)
+                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.SymbolLabels(o).TxT, StringTable.ReadString(50216) & o.ToString & StringTable.ReadString(49767), FormType)
                 Call SetButton2(DirectCast(cbutton2, ButtonNC))
             Case get_ContourButton06().Name
                 OperationCode = 32
-                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), ContourPlot.Legend.SLab(0).TxT, FormType)
+                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), ContourPlot.Legend.SymbolLabels(0).TxT, FormType)
             Case GetButton12().Name
                 OperationCode = 33
                 r = _sLabOrder(CheckedList01().SelectedIndex + 1)
-                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & r.ToString & StringTable.ReadString(49740), ContourPlot.Legend.SLab(r).TxT, FormType)
+                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & r.ToString & StringTable.ReadString(49740), ContourPlot.Legend.SymbolLabels(r).TxT, FormType)
             Case Button04().Name
                 OperationCode = 35
                 x = ContourPlot.Legend.GroupOrder(CheckedList03().SelectedIndex + 1)
                 cbutton2 = Button04()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.GLab(x).Title, StringTable.ReadString(50322), FormType)
+                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.GroupLabels(x).Title, StringTable.ReadString(50322), FormType)
                 Call Button04(DirectCast(cbutton2, ButtonNC))
             Case Button03().Name
                 OperationCode = 36
                 y = ContourPlot.Legend.GroupOrder(CheckedList03().SelectedIndex + 1)
-                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & y.ToString & StringTable.ReadString(50403), ContourPlot.Legend.GLab(y).Title, FormType)
+                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & y.ToString & StringTable.ReadString(50403), ContourPlot.Legend.GroupLabels(y).Title, FormType)
             Case Button06().Name
                 OperationCode = 39
                 vIdx = _vLabOrder(CheckedList02().SelectedIndex + 1)
                 cbutton2 = Button06()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.VLab(vIdx).Title, StringTable.ReadString(50526), FormType)
+                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.ValueLabels2(vIdx).Title, StringTable.ReadString(50526), FormType)
                 Call Button06(DirectCast(cbutton2, ButtonNC))
             Case Button05().Name
                 OperationCode = 40
                 vIdx2 = _vLabOrder(CheckedList02().SelectedIndex + 1)
-                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) & vIdx2.ToString & StringTable.ReadString(50403), ContourPlot.Legend.VLab(vIdx2).Title, FormType)
+                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) & vIdx2.ToString & StringTable.ReadString(50403), ContourPlot.Legend.ValueLabels2(vIdx2).Title, FormType)
             Case Button08().Name
                 OperationCode = 41
                 sIdx = _sLabOrder(CheckedList01().SelectedIndex + 1)
                 cbutton2 = Button06()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.SLab(sIdx).Title, StringTable.ReadString(50526), FormType)
+                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.SymbolLabels(sIdx).Title, StringTable.ReadString(50526), FormType)
                 Call Button06(DirectCast(cbutton2, ButtonNC))
             Case Button07().Name
                 OperationCode = 42
                 sIdx2 = _sLabOrder(CheckedList01().SelectedIndex + 1)
-                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & sIdx2.ToString & StringTable.ReadString(50403), ContourPlot.Legend.SLab(sIdx2).Title, FormType)
+                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & sIdx2.ToString & StringTable.ReadString(50403), ContourPlot.Legend.SymbolLabels(sIdx2).Title, FormType)
             Case get_Button10().Name
                 OperationCode = 201
                 iType2 = 0
@@ -452,7 +452,7 @@ Partial Class ContourPlotFrm
                 cmVLines = ContourPlot.Legend.NumVLab
                 ReDim SortRows(cmVLines)
                 For ii = 0 To ContourPlot.Legend.NumVLab
-                    SortRows(ii) = CType(ContourPlot.Legend.VLab(ii).Clone(), LegendStructures.LegendGroupType)
+                    SortRows(ii) = CType(ContourPlot.Legend.ValueLabels2(ii).Clone(), LegendStructures.LegendGroupType)
                 Next ii
                 ' Legend layout after the add: entries 0..NumLines-1 keep their positions, entry
                 ' NumLines is newly configured for the added line, and the extra-line entries move
@@ -461,22 +461,22 @@ Partial Class ContourPlotFrm
                 ContourPlot.Legend.NumVLab = ContourPlot.NumLines + ContourPlot.NumExtraLines
                 ' This is re-dimensioned without Preserve, so every entry is rebuilt from SortRows
                 ' below.
-                ReDim ContourPlot.Legend.VLab(ContourPlot.Legend.NumVLab)
+                ReDim ContourPlot.Legend.ValueLabels2(ContourPlot.Legend.NumVLab)
                 cnt = 0
                 For jj = 0 To ContourPlot.NumLines
                     If jj < ContourPlot.NumLines Then
-                        ContourPlot.Legend.VLab(jj) = CType(SortRows(jj).Clone(), LegendStructures.LegendGroupType)
+                        ContourPlot.Legend.ValueLabels2(jj) = CType(SortRows(jj).Clone(), LegendStructures.LegendGroupType)
                     Else
                         ' Only the index equal to NumLines reaches this branch. It gets a fresh
                         ' legend group built with first argument 3 and number NumLines.
-                        PlotRenderer3.ConfigureLegendGroup(3, ContourPlot.NumLines, ContourPlot.Legend.VLab(jj))
+                        PlotRenderer3.ConfigureLegendGroup(3, ContourPlot.NumLines, ContourPlot.Legend.ValueLabels2(jj))
                     End If
                     cnt = cnt + 1
                 Next jj
                 ' The extras start right after the new line. Extra kk lands at NumLines + kk and
                 ' comes from the old slot NumLines + kk - 1.
                 For kk = 1 To ContourPlot.NumExtraLines
-                    ContourPlot.Legend.VLab(kk + ContourPlot.NumLines) = CType(SortRows(kk + ContourPlot.NumLines - 1).Clone(), LegendStructures.LegendGroupType)
+                    ContourPlot.Legend.ValueLabels2(kk + ContourPlot.NumLines) = CType(SortRows(kk + ContourPlot.NumLines - 1).Clone(), LegendStructures.LegendGroupType)
                 Next kk
                 ' Lists map row k to array index k + 1, so the new Line(NumLines) sits at row
                 ' NumLines - 1.
@@ -489,7 +489,7 @@ Partial Class ContourPlotFrm
                     ' The same index is removed from Line and from VLab so each line keeps its
                     ' legend entry. The guard skips the delete when NumLines is 1 or less.
                     Call PlotFormFactory.RemoveArrayItem(ContourPlot.NumLines, jin, ContourPlot.Line)
-                    Call PlotFormFactory.RemoveArrayItem(ContourPlot.Legend.NumVLab, jin, ContourPlot.Legend.VLab)
+                    Call PlotFormFactory.RemoveArrayItem(ContourPlot.Legend.NumVLab, jin, ContourPlot.Legend.ValueLabels2)
                     Call PopulateLineList(ContourPlot.NumLines - 1)
                     Call PopulateLegendLabelList(ContourPlot.NumLines - 1)
                 End If
@@ -539,8 +539,8 @@ Partial Class ContourPlotFrm
                 ' The legend keeps one SLab per reference. NumSLab follows NumRefs, and the new
                 ' SLab is configured with first argument 4 and the new reference number.
                 ContourPlot.Legend.NumSLab = ContourPlot.ExtraSymbols.NumRefs
-                ReDim Preserve ContourPlot.Legend.SLab(ContourPlot.ExtraSymbols.NumRefs)
-                PlotRenderer3.ConfigureLegendGroup(4, ContourPlot.ExtraSymbols.NumRefs, ContourPlot.Legend.SLab(ContourPlot.ExtraSymbols.NumRefs))
+                ReDim Preserve ContourPlot.Legend.SymbolLabels(ContourPlot.ExtraSymbols.NumRefs)
+                PlotRenderer3.ConfigureLegendGroup(4, ContourPlot.ExtraSymbols.NumRefs, ContourPlot.Legend.SymbolLabels(ContourPlot.ExtraSymbols.NumRefs))
                 Call PopulateSymbolGroupList(jst)
                 Call PopulateRefSymbolList(ContourPlot.ExtraSymbols.NumRefs)
             Case GetButtonG().Name
@@ -561,7 +561,7 @@ Partial Class ContourPlotFrm
                     Call PlotFormFactory.RemoveArrayItem(ContourPlot.ExtraSymbols.NumGroups, jstart, ContourPlot.ExtraSymbols.Group)
                     Call PlotFormFactory.RemoveArrayItem(ContourPlot.ExtraSymbols.NumRefs, jstart, ContourPlot.ExtraSymbols.Ref)
                     Call PlotFormFactory.RemoveArrayItem(NumberOfGroups, jstart, ContourPlot.ExtraSymbols.Value)
-                    Call PlotFormFactory.RemoveArrayItem(ContourPlot.Legend.NumSLab, jstart, ContourPlot.Legend.SLab)
+                    Call PlotFormFactory.RemoveArrayItem(ContourPlot.Legend.NumSLab, jstart, ContourPlot.Legend.SymbolLabels)
                     Call PopulateSymbolGroupList(jinstart)
                     Call PopulateRefSymbolList(jinstart)
                 End If

@@ -19,7 +19,7 @@ Partial Public NotInheritable Class ContourPlotFrm
             ' Boxes are matched by Name, so control names must be unique. The first matching
             ' branch wins, and an unmatched box still reaches the redraw check below.
             If sName = GetComboBoxNCSlot02.Name Then
-                ContourPlot.Legend.TLab(0).TxT.Text = GetComboBoxNCSlot02.Text
+                ContourPlot.Legend.TextLabels(0).TxT.Text = GetComboBoxNCSlot02.Text
             ElseIf sName = get_ComboBox05.Name Then
                 ContourPlot.Axis(0).Label.Text = get_ComboBox05.Text
             ElseIf sName = GetComboBoxTwo2.Name Then

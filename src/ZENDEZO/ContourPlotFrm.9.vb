@@ -25,10 +25,10 @@ Partial Public Class ContourPlotFrm
 					' ItemCheck fires before the check state changes, so the new state comes from
 					' e.NewValue. List positions are zero-based; GroupOrder is one-based and maps
 					' a position to its GLab index.
-					ContourPlot.Legend.GLab(ContourPlot.Legend.GroupOrder(e.Index + 1)).Show = LegType.Hide 'This is on or off
+					ContourPlot.Legend.GroupLabels(ContourPlot.Legend.GroupOrder(e.Index + 1)).Show = LegType.Hide 'This is on or off
 					get_ContourPanel05().Enabled = False 'Unchecked
 				Else
-					ContourPlot.Legend.GLab(ContourPlot.Legend.GroupOrder(e.Index + 1)).Show = LegType.Show
+					ContourPlot.Legend.GroupLabels(ContourPlot.Legend.GroupOrder(e.Index + 1)).Show = LegType.Show
 					get_ContourPanel05().Enabled = True
 				End If
 				StartPlotWorker()
@@ -39,10 +39,10 @@ Partial Public Class ContourPlotFrm
 				Index = _vLabOrder(e.Index + 1)
 				If Index <= ContourPlot.Legend.NumVLab And Index > 0 Then
 					If e.NewValue = CheckState.Unchecked Then
-						ContourPlot.Legend.VLab(Index).Show = LegType.Hide
+						ContourPlot.Legend.ValueLabels2(Index).Show = LegType.Hide
 						get_ContourPanel09().Enabled = False
 					Else
-						ContourPlot.Legend.VLab(Index).Show = LegType.Show
+						ContourPlot.Legend.ValueLabels2(Index).Show = LegType.Show
 						get_ContourPanel09().Enabled = True
 					End If
 					StartPlotWorker()
@@ -53,10 +53,10 @@ Partial Public Class ContourPlotFrm
 				Index = _sLabOrder(e.Index + 1)
 				If Index <= ContourPlot.Legend.NumSLab And Index > 0 Then
 					If e.NewValue = CheckState.Unchecked Then
-						ContourPlot.Legend.SLab(Index).Show = LegType.Hide
+						ContourPlot.Legend.SymbolLabels(Index).Show = LegType.Hide
 						GetPanel24().Enabled = False
 					Else
-						ContourPlot.Legend.SLab(Index).Show = LegType.Show
+						ContourPlot.Legend.SymbolLabels(Index).Show = LegType.Show
 						GetPanel24().Enabled = True
 					End If
 					StartPlotWorker()
@@ -162,18 +162,18 @@ Partial Public Class ContourPlotFrm
 
 					Case get_ContourTextBox01().Name 'For labels
 						Pn = ContourPlot.Legend.GroupOrder(CheckedList03().SelectedIndex + 1)
-						ContourPlot.Legend.GLab(Pn).TxT.Text = get_ContourTextBox01().Text
+						ContourPlot.Legend.GroupLabels(Pn).TxT.Text = get_ContourTextBox01().Text
 					Case GetTextBox1().Name
-						ContourPlot.Legend.VLab(_vLabOrder(CheckedList02().SelectedIndex + 1)).TxT.Text = GetTextBox1().Text
+						ContourPlot.Legend.ValueLabels2(_vLabOrder(CheckedList02().SelectedIndex + 1)).TxT.Text = GetTextBox1().Text
 					Case GetTextBox2().Name
-						ContourPlot.Legend.SLab(_sLabOrder(CheckedList01().SelectedIndex + 1)).TxT.Text = GetTextBox2().Text
+						ContourPlot.Legend.SymbolLabels(_sLabOrder(CheckedList01().SelectedIndex + 1)).TxT.Text = GetTextBox2().Text
 					Case TextBox01().Name 'For labels
 						Pn = ContourPlot.Legend.GroupOrder(CheckedList03().SelectedIndex + 1)
-						ContourPlot.Legend.GLab(Pn).Title.Text = TextBox01().Text
+						ContourPlot.Legend.GroupLabels(Pn).Title.Text = TextBox01().Text
 					Case TextBox02().Name
-						ContourPlot.Legend.VLab(_vLabOrder(CheckedList02().SelectedIndex + 1)).Title.Text = TextBox02().Text
+						ContourPlot.Legend.ValueLabels2(_vLabOrder(CheckedList02().SelectedIndex + 1)).Title.Text = TextBox02().Text
 					Case TextBox03().Name
-						ContourPlot.Legend.SLab(_sLabOrder(CheckedList01().SelectedIndex + 1)).Title.Text = TextBox03().Text
+						ContourPlot.Legend.SymbolLabels(_sLabOrder(CheckedList01().SelectedIndex + 1)).Title.Text = TextBox03().Text
 
 					Case GetTextBoxNCSlot52().Name
 						' Empty or non-numeric text stores 0 rather than a converted value.

@@ -136,12 +136,12 @@ Partial Public NotInheritable Class DblDendroFrm
                     If eventArgs.NewValue = CheckState.Unchecked Then
                         ' GroupOrder turns a display position into a GLab number, so the list
                         ' order can differ from the GLab order.
-                        _dendroStructure.Legend.GLab(_dendroStructure.Legend.GroupOrder(TempNum)).Show = 0
+                        _dendroStructure.Legend.GroupLabels(_dendroStructure.Legend.GroupOrder(TempNum)).Show = 0
                         ' The panel's enabled state follows only the item just toggled, not
                         ' whether any item is still checked.
                         GetPanel104.Enabled = False
                     Else
-                        _dendroStructure.Legend.GLab(_dendroStructure.Legend.GroupOrder(TempNum)).Show = 1
+                        _dendroStructure.Legend.GroupLabels(_dendroStructure.Legend.GroupOrder(TempNum)).Show = 1
                         GetPanel104.Enabled = True
                     End If
                     StartBackgroundWork()
@@ -152,10 +152,10 @@ Partial Public NotInheritable Class DblDendroFrm
                     LegNum = _vLabIndexMap((eventArgs.Index) + 1)
                     If LegNum <= _dendroStructure.Legend.NumVLab And LegNum > 0 Then
                         If eventArgs.NewValue = CheckState.Unchecked Then
-                            _dendroStructure.Legend.VLab(LegNum).Show = 0
+                            _dendroStructure.Legend.ValueLabels2(LegNum).Show = 0
                             GetPanel3.Enabled = False
                         Else
-                            _dendroStructure.Legend.VLab(LegNum).Show = 1
+                            _dendroStructure.Legend.ValueLabels2(LegNum).Show = 1
                             GetPanel3.Enabled = True
                         End If
                         StartBackgroundWork()
@@ -167,10 +167,10 @@ Partial Public NotInheritable Class DblDendroFrm
                     LegNum = _rowClusterIds((eventArgs.Index) + 1)
                     If LegNum <= _dendroStructure.Legend.NumSLab And LegNum > 0 Then
                         If eventArgs.NewValue = CheckState.Unchecked Then
-                            _dendroStructure.Legend.SLab(LegNum).Show = 0
+                            _dendroStructure.Legend.SymbolLabels(LegNum).Show = 0
                             GetPanel112.Enabled = False
                         Else
-                            _dendroStructure.Legend.SLab(LegNum).Show = 1
+                            _dendroStructure.Legend.SymbolLabels(LegNum).Show = 1
                             GetPanel112.Enabled = True
                         End If
                         StartBackgroundWork()

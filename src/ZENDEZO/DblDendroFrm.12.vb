@@ -63,25 +63,25 @@ Partial Public NotInheritable Class DblDendroFrm
                     ' GroupOrder turns the list position into the group's label index, so the list
                     ' can show groups in a different order from GLab.
                     T = _dendroStructure.Legend.GroupOrder(GetCheckedListBox21().SelectedIndex + 1)
-                    _dendroStructure.Legend.GLab(T).TxT.Text = GetTextBox60().Text
+                    _dendroStructure.Legend.GroupLabels(T).TxT.Text = GetTextBox60().Text
 
                 Case GetTextBox1().Name
                     ' List rows map to VLab entries through _vLabIndexMap, not by position.
-                    _dendroStructure.Legend.VLab(_vLabIndexMap(GetCheckedListBox20().SelectedIndex + 1)).TxT.Text = GetTextBox1().Text
+                    _dendroStructure.Legend.ValueLabels2(_vLabIndexMap(GetCheckedListBox20().SelectedIndex + 1)).TxT.Text = GetTextBox1().Text
 
                 Case GetTextBox2().Name
                     ' List rows map to SLab entries through _rowClusterIds.
-                    _dendroStructure.Legend.SLab(_rowClusterIds(GetCheckedListBox19().SelectedIndex + 1)).TxT.Text = GetTextBox2().Text
+                    _dendroStructure.Legend.SymbolLabels(_rowClusterIds(GetCheckedListBox19().SelectedIndex + 1)).TxT.Text = GetTextBox2().Text
 
                 Case GetTextBox28().Name
                     T = _dendroStructure.Legend.GroupOrder(GetCheckedListBox21().SelectedIndex + 1)
-                    _dendroStructure.Legend.GLab(T).Title.Text = GetTextBox28().Text
+                    _dendroStructure.Legend.GroupLabels(T).Title.Text = GetTextBox28().Text
 
                 Case GetTextBox35().Name
-                    _dendroStructure.Legend.VLab(_vLabIndexMap(GetCheckedListBox20().SelectedIndex + 1)).Title.Text = GetTextBox35().Text
+                    _dendroStructure.Legend.ValueLabels2(_vLabIndexMap(GetCheckedListBox20().SelectedIndex + 1)).Title.Text = GetTextBox35().Text
 
                 Case GetTextBox40().Name
-                    _dendroStructure.Legend.SLab(_rowClusterIds(GetCheckedListBox19().SelectedIndex + 1)).Title.Text = GetTextBox40().Text
+                    _dendroStructure.Legend.SymbolLabels(_rowClusterIds(GetCheckedListBox19().SelectedIndex + 1)).Title.Text = GetTextBox40().Text
 
                 Case get_TextBoxNc42().Name
                     _dendroStructure.GL.LabelNumberMin = get_TextBoxNc42().Text

@@ -79,36 +79,36 @@ Partial Public NotInheritable Class DblDendroFrm
             Case GetSpinBoxSlot45().Name              'Variable Legend Symbol Size
                 ' This box always writes slot 0. The per-item box below writes the slot given by
                 ' _rowClusterIds, so the two touch the same entry only when that map yields 0.
-                _dendroStructure.Legend.SLab(0).SymbolSize = Convert.ToInt32(CType(GetSpinBoxSlot45(), System.Windows.Forms.NumericUpDown).Value)
+                _dendroStructure.Legend.SymbolLabels(0).SymbolSize = Convert.ToInt32(CType(GetSpinBoxSlot45(), System.Windows.Forms.NumericUpDown).Value)
             Case GetSpinBoxSlot36().Name              'Variable Legend Symbol Size
                 ' _rowClusterIds turns a 1-based list position into an SLab index. The list order
                 ' can therefore differ from the storage order.
-                _dendroStructure.Legend.SLab(_rowClusterIds(GetCheckedListBox19().SelectedIndex + 1)).SymbolSize = Convert.ToInt32(CType(GetSpinBoxSlot36(), System.Windows.Forms.NumericUpDown).Value)
+                _dendroStructure.Legend.SymbolLabels(_rowClusterIds(GetCheckedListBox19().SelectedIndex + 1)).SymbolSize = Convert.ToInt32(CType(GetSpinBoxSlot36(), System.Windows.Forms.NumericUpDown).Value)
             Case GetSpinBox86().Name              'Cluster Legend Symbol Size
-                _dendroStructure.Legend.GLab(0).SymbolSize = Convert.ToInt32(CType(GetSpinBox86(), System.Windows.Forms.NumericUpDown).Value)
+                _dendroStructure.Legend.GroupLabels(0).SymbolSize = Convert.ToInt32(CType(GetSpinBox86(), System.Windows.Forms.NumericUpDown).Value)
             Case GetSpinBoxGroupSymbolSize().Name              'Cluster Legend Symbol Size
                 ' GroupOrder turns the 1-based list position into the GLab index. GLab(0) is
                 ' written only by the box above.
                 o = _dendroStructure.Legend.GroupOrder(GetCheckedListBox21().SelectedIndex + 1)
-                _dendroStructure.Legend.GLab(o).SymbolSize = Convert.ToInt32(CType(GetSpinBoxGroupSymbolSize(), System.Windows.Forms.NumericUpDown).Value)
+                _dendroStructure.Legend.GroupLabels(o).SymbolSize = Convert.ToInt32(CType(GetSpinBoxGroupSymbolSize(), System.Windows.Forms.NumericUpDown).Value)
             Case GetSpinBox09().Name 'LegendGroupType VerticalSpace
                 o = _dendroStructure.Legend.GroupOrder(GetCheckedListBox21().SelectedIndex + 1)
-                _dendroStructure.Legend.GLab(o).VerticalSpace = Convert.ToInt32(CType(GetSpinBox09(), System.Windows.Forms.NumericUpDown).Value)
+                _dendroStructure.Legend.GroupLabels(o).VerticalSpace = Convert.ToInt32(CType(GetSpinBox09(), System.Windows.Forms.NumericUpDown).Value)
             Case GetSpinBox12().Name        'Variable Legend Group VerticalSpace
                 ' _vLabIndexMap maps the 1-based list position to a VLab index, as _rowClusterIds
                 ' does for SLab.
-                _dendroStructure.Legend.VLab(_vLabIndexMap(GetCheckedListBox20().SelectedIndex + 1)).VerticalSpace = Convert.ToInt32(CType(GetSpinBox12(), System.Windows.Forms.NumericUpDown).Value)
+                _dendroStructure.Legend.ValueLabels2(_vLabIndexMap(GetCheckedListBox20().SelectedIndex + 1)).VerticalSpace = Convert.ToInt32(CType(GetSpinBox12(), System.Windows.Forms.NumericUpDown).Value)
             Case GetSpinBox15().Name
-                _dendroStructure.Legend.SLab(_rowClusterIds(GetCheckedListBox19().SelectedIndex + 1)).VerticalSpace = Convert.ToInt32(CType(GetSpinBox15(), System.Windows.Forms.NumericUpDown).Value)
+                _dendroStructure.Legend.SymbolLabels(_rowClusterIds(GetCheckedListBox19().SelectedIndex + 1)).VerticalSpace = Convert.ToInt32(CType(GetSpinBox15(), System.Windows.Forms.NumericUpDown).Value)
 
             Case GetSpinBox3().Name              'Variable Legend Group Width 
-                _dendroStructure.Legend.VLab(0).Width = Convert.ToInt32(CType(GetSpinBox3(), System.Windows.Forms.NumericUpDown).Value)
+                _dendroStructure.Legend.ValueLabels2(0).Width = Convert.ToInt32(CType(GetSpinBox3(), System.Windows.Forms.NumericUpDown).Value)
             Case GetSpinBox2().Name              'Variable Legend Group Width
-                _dendroStructure.Legend.VLab(_vLabIndexMap(GetCheckedListBox20().SelectedIndex + 1)).Width = Convert.ToInt32(CType(GetSpinBox2(), System.Windows.Forms.NumericUpDown).Value)
+                _dendroStructure.Legend.ValueLabels2(_vLabIndexMap(GetCheckedListBox20().SelectedIndex + 1)).Width = Convert.ToInt32(CType(GetSpinBox2(), System.Windows.Forms.NumericUpDown).Value)
             Case GetSpinBox4().Name              'Variable Legend Group Length 
-                _dendroStructure.Legend.VLab(0).Length = Convert.ToInt32(CType(GetSpinBox4(), System.Windows.Forms.NumericUpDown).Value)
+                _dendroStructure.Legend.ValueLabels2(0).Length = Convert.ToInt32(CType(GetSpinBox4(), System.Windows.Forms.NumericUpDown).Value)
             Case GetSpinBox1().Name              'Variable Legend Group Length
-                _dendroStructure.Legend.VLab(_vLabIndexMap(GetCheckedListBox20().SelectedIndex + 1)).Length = Convert.ToInt32(CType(GetSpinBox1(), System.Windows.Forms.NumericUpDown).Value)
+                _dendroStructure.Legend.ValueLabels2(_vLabIndexMap(GetCheckedListBox20().SelectedIndex + 1)).Length = Convert.ToInt32(CType(GetSpinBox1(), System.Windows.Forms.NumericUpDown).Value)
             Case GetSpinBoxNc1().Name
                 ' The plot margins are not in name order: Nc1 writes 2, Nc2 writes 3, SpinBox12
                 ' writes 0 and Nc3 writes 1.

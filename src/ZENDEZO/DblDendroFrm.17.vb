@@ -223,7 +223,7 @@ Partial Public NotInheritable Class DblDendroFrm
 			If _dendroStructure.Line(i).Active = 1 Then
 				count += 1
 				_vLabIndexMap(count) = i
-				If _dendroStructure.Legend.VLab(i).Show = 0 Then
+				If _dendroStructure.Legend.ValueLabels2(i).Show = 0 Then
 					isChecked = False
 				Else
 					isChecked = True
@@ -234,12 +234,12 @@ Partial Public NotInheritable Class DblDendroFrm
 		For i = _dendroStructure.NumLines + 1 To _dendroStructure.Legend.NumVLab
 			count = count + 1
 			_vLabIndexMap(count) = i
-			If _dendroStructure.Legend.VLab(i).Show = 0 Then
+			If _dendroStructure.Legend.ValueLabels2(i).Show = 0 Then
 				isChecked = False
 			Else
 				isChecked = True
 			End If
-			GetCheckedListBox20.Items.Add(_dendroStructure.Legend.VLab(i).RefLineLabel, isChecked)
+			GetCheckedListBox20.Items.Add(_dendroStructure.Legend.ValueLabels2(i).RefLineLabel, isChecked)
 		Next i
 		' Setting SelectedIndex on an empty list would throw, so selection needs at least one
 		' item.
@@ -278,7 +278,7 @@ Partial Public NotInheritable Class DblDendroFrm
 			' number, not by position.
 			label = prefix & _dendroStructure.Legend.GroupOrder(i).ToString
 			isChecked = True
-			If _dendroStructure.Legend.GLab(_dendroStructure.Legend.GroupOrder(i)).Show = 0 Then
+			If _dendroStructure.Legend.GroupLabels(_dendroStructure.Legend.GroupOrder(i)).Show = 0 Then
 				isChecked = False
 			End If
 			GetCheckedListBox21.Items.Add(label, isChecked)
@@ -318,7 +318,7 @@ Partial Public NotInheritable Class DblDendroFrm
 			If _dendroStructure.ExtraSymbols.Ref(i).Active Then
 				count = count + 1
 				_rowClusterIds(count) = i
-				If _dendroStructure.Legend.SLab(i).Show = 0 Then
+				If _dendroStructure.Legend.SymbolLabels(i).Show = 0 Then
 					isChecked = False
 				Else
 					isChecked = True

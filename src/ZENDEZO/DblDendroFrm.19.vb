@@ -347,7 +347,7 @@ Partial Public NotInheritable Class DblDendroFrm
         ' order of groups can differ from their storage order in GLab.
         Dim groupIndex As Integer = _dendroStructure.Legend.GroupOrder(GetCheckedListBox21().SelectedIndex + 1)
         isChecked = GetCheckedListBox21().GetItemChecked(GetCheckedListBox21().SelectedIndex)
-        With _dendroStructure.Legend.GLab(groupIndex)
+        With _dendroStructure.Legend.GroupLabels(groupIndex)
             ' The item's check state is written back into the structure here, so selecting a group
             ' also saves whether it is shown.
             If Not isChecked Then

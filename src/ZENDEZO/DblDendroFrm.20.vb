@@ -16,7 +16,7 @@ Partial Public NotInheritable Class DblDendroFrm
             ' Entries whose mapped number falls outside 1..NumVLab are skipped, and every control
             ' then keeps its previous contents.
             If (c <= _dendroStructure.Legend.NumVLab And c > 0) Then
-                With _dendroStructure.Legend.VLab(c)
+                With _dendroStructure.Legend.ValueLabels2(c)
                     ' Show is written before the controls are loaded, so the check state is stored
                     ' even if nothing else changes. The panel is enabled only while the entry is
                     ' shown.
@@ -81,7 +81,7 @@ Partial Public NotInheritable Class DblDendroFrm
             Dim IsOn As Boolean = GetCheckedListBox19.GetItemChecked(SelDex)
             Dim c As Integer = _rowClusterIds(SelDex + 1)
             If (c <= _dendroStructure.Legend.NumSLab And c > 0) Then
-                With _dendroStructure.Legend.SLab(c)
+                With _dendroStructure.Legend.SymbolLabels(c)
                     If IsOn = False Then
                         .Show = 0
                         GetPanel112.Enabled = False

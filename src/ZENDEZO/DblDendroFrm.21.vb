@@ -605,23 +605,23 @@ Partial Public NotInheritable Class DblDendroFrm
 
     ' The legend controls show entry 1 of GLab, VLab and SLab. Entry 0 is read only for symbol
     ' size, width and length further down.
-    SetCheckOnly(GetCheckBoxSlot52, _dendroStructure.Legend.GLab(1).NewColumn)
+    SetCheckOnly(GetCheckBoxSlot52, _dendroStructure.Legend.GroupLabels(1).NewColumn)
 
-    SetCheckOnly(GetCheckBoxSlot31, _dendroStructure.Legend.VLab(1).NewColumn)
+    SetCheckOnly(GetCheckBoxSlot31, _dendroStructure.Legend.ValueLabels2(1).NewColumn)
 
-    SetCheckOnly(GetCheckBoxSlot32, _dendroStructure.Legend.SLab(1).NewColumn)
+    SetCheckOnly(GetCheckBoxSlot32, _dendroStructure.Legend.SymbolLabels(1).NewColumn)
 
-    SetCheckAndPanelEnabled(GetCheckBox10, GetPanel08, _dendroStructure.Legend.GLab(1).ShowVertSpace)
+    SetCheckAndPanelEnabled(GetCheckBox10, GetPanel08, _dendroStructure.Legend.GroupLabels(1).ShowVertSpace)
 
-    SetCheckAndPanelEnabled(GetCheckBox13, GetPanel11, _dendroStructure.Legend.VLab(1).ShowVertSpace)
+    SetCheckAndPanelEnabled(GetCheckBox13, GetPanel11, _dendroStructure.Legend.ValueLabels2(1).ShowVertSpace)
 
-    SetCheckAndPanelEnabled(GetCheckBox16, GetPanel14, _dendroStructure.Legend.SLab(1).ShowVertSpace)
+    SetCheckAndPanelEnabled(GetCheckBox16, GetPanel14, _dendroStructure.Legend.SymbolLabels(1).ShowVertSpace)
 
-    SetCheckAndPanelEnabled(GetCheckBox29, GetPanel27, _dendroStructure.Legend.GLab(1).CustomTitle)
+    SetCheckAndPanelEnabled(GetCheckBox29, GetPanel27, _dendroStructure.Legend.GroupLabels(1).CustomTitle)
 
-    SetCheckAndPanelEnabled(GetCheckBox362, GetPanel32, _dendroStructure.Legend.VLab(1).CustomTitle)
+    SetCheckAndPanelEnabled(GetCheckBox362, GetPanel32, _dendroStructure.Legend.ValueLabels2(1).CustomTitle)
 
-    SetCheckAndPanelEnabled(GetCheckBox41, GetPanel37, _dendroStructure.Legend.SLab(1).CustomTitle)
+    SetCheckAndPanelEnabled(GetCheckBox41, GetPanel37, _dendroStructure.Legend.SymbolLabels(1).CustomTitle)
 
     Dim Lab12 As String = StringTable.ReadString(60160)
 
@@ -730,65 +730,65 @@ Partial Public NotInheritable Class DblDendroFrm
       GetPanel9.Enabled = True
     End If
 
-    SetSpinValue(GetSpinBox09, _dendroStructure.Legend.GLab(1).VerticalSpace)
+    SetSpinValue(GetSpinBox09, _dendroStructure.Legend.GroupLabels(1).VerticalSpace)
 
-    SetSpinValue(GetSpinBox12, _dendroStructure.Legend.VLab(1).VerticalSpace)
+    SetSpinValue(GetSpinBox12, _dendroStructure.Legend.ValueLabels2(1).VerticalSpace)
 
-    SetSpinValue(GetSpinBox15, _dendroStructure.Legend.SLab(1).VerticalSpace)
+    SetSpinValue(GetSpinBox15, _dendroStructure.Legend.SymbolLabels(1).VerticalSpace)
 
     ' Symbol sizes, widths and lengths are loaded for both entry 0 and entry 1 of the legend label
     ' arrays.
-    SetSpinValue(GetSpinBox86, _dendroStructure.Legend.GLab(0).SymbolSize)
+    SetSpinValue(GetSpinBox86, _dendroStructure.Legend.GroupLabels(0).SymbolSize)
 
-    SetSpinValue(SpinGroupSymbolSize, _dendroStructure.Legend.GLab(1).SymbolSize)
+    SetSpinValue(SpinGroupSymbolSize, _dendroStructure.Legend.GroupLabels(1).SymbolSize)
 
-    SetSpinValue(GetSpinBoxSlot45, _dendroStructure.Legend.SLab(0).SymbolSize)
+    SetSpinValue(GetSpinBoxSlot45, _dendroStructure.Legend.SymbolLabels(0).SymbolSize)
 
-    SetSpinValue(GetSpinBoxSlot36, _dendroStructure.Legend.SLab(1).SymbolSize)
+    SetSpinValue(GetSpinBoxSlot36, _dendroStructure.Legend.SymbolLabels(1).SymbolSize)
 
-    SetSpinValue(GetSpinBox3, _dendroStructure.Legend.VLab(0).Width)
+    SetSpinValue(GetSpinBox3, _dendroStructure.Legend.ValueLabels2(0).Width)
 
-    SetSpinValue(GetSpinBox4, _dendroStructure.Legend.VLab(0).Length)
+    SetSpinValue(GetSpinBox4, _dendroStructure.Legend.ValueLabels2(0).Length)
 
-    SetSpinValue(GetSpinBox2, _dendroStructure.Legend.VLab(1).Width)
+    SetSpinValue(GetSpinBox2, _dendroStructure.Legend.ValueLabels2(1).Width)
 
-    SetSpinValue(GetSpinBox1, _dendroStructure.Legend.VLab(1).Length)
+    SetSpinValue(GetSpinBox1, _dendroStructure.Legend.ValueLabels2(1).Length)
 
     ' These six legend text boxes pass 1 as the first argument of SetTextBoxText, where every
     ' other call in this method passes 0.
-    SetTextBoxText(1, GetTextBox28, _dendroStructure.Legend.GLab(1).Title.Text)
+    SetTextBoxText(1, GetTextBox28, _dendroStructure.Legend.GroupLabels(1).Title.Text)
 
-    SetTextBoxText(1, GetTextBox35, _dendroStructure.Legend.VLab(1).Title.Text)
+    SetTextBoxText(1, GetTextBox35, _dendroStructure.Legend.ValueLabels2(1).Title.Text)
 
-    SetTextBoxText(1, GetTextBox40, _dendroStructure.Legend.SLab(1).Title.Text)
+    SetTextBoxText(1, GetTextBox40, _dendroStructure.Legend.SymbolLabels(1).Title.Text)
 
-    SetTextBoxText(1, GetTextBox60, _dendroStructure.Legend.GLab(1).TxT.Text)
+    SetTextBoxText(1, GetTextBox60, _dendroStructure.Legend.GroupLabels(1).TxT.Text)
 
-    SetTextBoxText(1, GetTextBox1, _dendroStructure.Legend.VLab(1).TxT.Text)
+    SetTextBoxText(1, GetTextBox1, _dendroStructure.Legend.ValueLabels2(1).TxT.Text)
 
-    SetTextBoxText(1, GetTextBox2, _dendroStructure.Legend.SLab(1).TxT.Text)
+    SetTextBoxText(1, GetTextBox2, _dendroStructure.Legend.SymbolLabels(1).TxT.Text)
 
-    SetCheckAndPanelEnabled(GetCheckBox76, GetPanel100, _dendroStructure.Legend.GLab(1).CustomFont)
+    SetCheckAndPanelEnabled(GetCheckBox76, GetPanel100, _dendroStructure.Legend.GroupLabels(1).CustomFont)
 
-    SetCheckAndPanelEnabled(GetCheckBox74, GetPanel1022, _dendroStructure.Legend.GLab(1).CustomLabel)
+    SetCheckAndPanelEnabled(GetCheckBox74, GetPanel1022, _dendroStructure.Legend.GroupLabels(1).CustomLabel)
 
-    SetCheckAndPanelEnabled(GetCheckBox78, GetPanel98, _dendroStructure.Legend.GLab(1).CustomLayout)
+    SetCheckAndPanelEnabled(GetCheckBox78, GetPanel98, _dendroStructure.Legend.GroupLabels(1).CustomLayout)
 
-    SetCheckAndPanelEnabled(GetCheckBoxSlot29, GetPanelSlot30, _dendroStructure.Legend.GLab(1).CustomSize)
+    SetCheckAndPanelEnabled(GetCheckBoxSlot29, GetPanelSlot30, _dendroStructure.Legend.GroupLabels(1).CustomSize)
 
-    SetCheckAndPanelEnabled(GetCheckBox42, GetPanel7, _dendroStructure.Legend.VLab(1).CustomFont)
+    SetCheckAndPanelEnabled(GetCheckBox42, GetPanel7, _dendroStructure.Legend.ValueLabels2(1).CustomFont)
 
-    SetCheckAndPanelEnabled(GetCheckBox35, GetPanel6, _dendroStructure.Legend.VLab(1).CustomLayout)
+    SetCheckAndPanelEnabled(GetCheckBox35, GetPanel6, _dendroStructure.Legend.ValueLabels2(1).CustomLayout)
 
-    SetCheckAndPanelEnabled(GetCheckBox2, GetPanel5, _dendroStructure.Legend.VLab(1).CustomWidth)
+    SetCheckAndPanelEnabled(GetCheckBox2, GetPanel5, _dendroStructure.Legend.ValueLabels2(1).CustomWidth)
 
-    SetCheckAndPanelEnabled(GetCheckBox1, GetPanel4, _dendroStructure.Legend.VLab(1).CustomLength)
+    SetCheckAndPanelEnabled(GetCheckBox1, GetPanel4, _dendroStructure.Legend.ValueLabels2(1).CustomLength)
 
-    SetCheckAndPanelEnabled(GetCheckBox6, GetPanel13, _dendroStructure.Legend.SLab(1).CustomFont)
+    SetCheckAndPanelEnabled(GetCheckBox6, GetPanel13, _dendroStructure.Legend.SymbolLabels(1).CustomFont)
 
-    SetCheckAndPanelEnabled(GetCheckBox5, GetPanel122, _dendroStructure.Legend.SLab(1).CustomLayout)
+    SetCheckAndPanelEnabled(GetCheckBox5, GetPanel122, _dendroStructure.Legend.SymbolLabels(1).CustomLayout)
 
-    SetCheckAndPanelEnabled(GetCheckBoxSlot38, GetPanelSlot35, _dendroStructure.Legend.SLab(1).CustomSize)
+    SetCheckAndPanelEnabled(GetCheckBoxSlot38, GetPanelSlot35, _dendroStructure.Legend.SymbolLabels(1).CustomSize)
 
     SetSpinValue(GetSpinBoxSlot22, _dendroStructure.Legend.MarginInside(0))
 

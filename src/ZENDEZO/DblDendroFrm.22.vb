@@ -276,7 +276,7 @@ Partial Public NotInheritable Class DblDendroFrm
 		Panel112.Enabled = False
 		_dendroStructure.Legend.NumSLab = _dendroStructure.ExtraSymbols.NumRefs
 		' Preserve keeps existing symbol labels when the reference count changes.
-		ReDim Preserve _dendroStructure.Legend.SLab(_dendroStructure.ExtraSymbols.NumRefs)
+		ReDim Preserve _dendroStructure.Legend.SymbolLabels(_dendroStructure.ExtraSymbols.NumRefs)
 		FillSymbolRefList(MyInput)
 	End Sub
 	''' <summary>
@@ -315,15 +315,15 @@ Partial Public NotInheritable Class DblDendroFrm
 		Dim I As Integer
 
 		For I = 0 To _dendroStructure.Legend.NumVLab
-			HelpSLab(I) = CType(_dendroStructure.Legend.VLab(I).Clone, LegendGroupType)
+			HelpSLab(I) = CType(_dendroStructure.Legend.ValueLabels2(I).Clone, LegendGroupType)
 		Next
 
 
 		_dendroStructure.Legend.NumVLab = _dendroStructure.NumLines + _dendroStructure.NumExtraLines
-		ReDim _dendroStructure.Legend.VLab(_dendroStructure.Legend.NumVLab)
+		ReDim _dendroStructure.Legend.ValueLabels2(_dendroStructure.Legend.NumVLab)
 
 		For I = 0 To _dendroStructure.NumLines
-			_dendroStructure.Legend.VLab(I) = CType(HelpSLab(I).Clone, LegendGroupType)
+			_dendroStructure.Legend.ValueLabels2(I) = CType(HelpSLab(I).Clone, LegendGroupType)
 		Next
 		Dim J As Integer
 		Dim Pos As Integer
@@ -343,12 +343,12 @@ Partial Public NotInheritable Class DblDendroFrm
 			Next
 			JPos = JPos + 1
 			If Pos > 0 Then
-				_dendroStructure.Legend.VLab(JPos) = CType(HelpSLab(Pos).Clone, LegendGroupType)
+				_dendroStructure.Legend.ValueLabels2(JPos) = CType(HelpSLab(Pos).Clone, LegendGroupType)
 
 			Else
 				' An extra line with no previous entry gets default settings and starts hidden
 				' (Show = 0).
-				With _dendroStructure.Legend.VLab(JPos)
+				With _dendroStructure.Legend.ValueLabels2(JPos)
 					.TxT.SetText(1, LineLabel)
 					.TxT.ApplyDefaults(1)
 					.Title.SetText(1, StringTable.ReadString(50523))

@@ -14,7 +14,7 @@ Partial Public NotInheritable Class DblDendroFrm
     Private Sub BuildPlotData()
         Dim Count As Integer = 0
         Dim Dendro1Type(0) As DblDendro1Type
-        DendroInput.SPL.Labels.FillList()
+        DendroInput.SPL.Labels.LoadLabels()
         Dim Data As ClusterData
         AxisScaling2.InitPercentileArrays(Count, Dendro1Type)
 

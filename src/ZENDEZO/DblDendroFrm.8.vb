@@ -201,43 +201,43 @@ Partial Public NotInheritable Class DblDendroFrm
                ' display order and the storage order can differ. With no selection, SelectedIndex
                ' is -1 and entry 0 is read.
                Dim i As Integer = _dendroStructure.Legend.GroupOrder(CheckedListBox21.SelectedIndex + 1)
-               PlotRenderer3.SetFlagFromCheckBox(CheckBoxSlot52, _dendroStructure.Legend.GLab(i).NewColumn)
+               PlotRenderer3.SetFlagFromCheckBox(CheckBoxSlot52, _dendroStructure.Legend.GroupLabels(i).NewColumn)
 
             Case CheckBoxSlot31.Name
                ' _vLabIndexMap turns the one-based list position into the VLab index. For example,
                ' selecting the third item reads _vLabIndexMap(3).
                Dim i As Integer = _vLabIndexMap(CheckedListBox20.SelectedIndex + 1)
-               PlotRenderer3.SetFlagFromCheckBox(CheckBoxSlot31, _dendroStructure.Legend.VLab(i).NewColumn)
+               PlotRenderer3.SetFlagFromCheckBox(CheckBoxSlot31, _dendroStructure.Legend.ValueLabels2(i).NewColumn)
 
             Case CheckBoxSlot32.Name
                ' _rowClusterIds turns the one-based list position into the SLab index. All SLab
                ' options below use this same lookup.
                Dim i As Integer = _rowClusterIds(CheckedListBox19.SelectedIndex + 1)
-               PlotRenderer3.SetFlagFromCheckBox(CheckBoxSlot32, _dendroStructure.Legend.SLab(i).NewColumn)
+               PlotRenderer3.SetFlagFromCheckBox(CheckBoxSlot32, _dendroStructure.Legend.SymbolLabels(i).NewColumn)
 
             Case CheckBox10.Name
                Dim n As Integer = _dendroStructure.Legend.GroupOrder(CheckedListBox21.SelectedIndex + 1)
-               PlotRenderer3.ToggleControlAndFlag(CheckBox10, Panel08, _dendroStructure.Legend.GLab(n).ShowVertSpace)
+               PlotRenderer3.ToggleControlAndFlag(CheckBox10, Panel08, _dendroStructure.Legend.GroupLabels(n).ShowVertSpace)
 
             Case CheckBox13.Name
                Dim n As Integer = _vLabIndexMap(CheckedListBox20.SelectedIndex + 1)
-               PlotRenderer3.ToggleControlAndFlag(CheckBox13, Panel11, _dendroStructure.Legend.VLab(n).ShowVertSpace)
+               PlotRenderer3.ToggleControlAndFlag(CheckBox13, Panel11, _dendroStructure.Legend.ValueLabels2(n).ShowVertSpace)
 
             Case CheckBox16.Name
                Dim n As Integer = _rowClusterIds(CheckedListBox19.SelectedIndex + 1)
-               PlotRenderer3.ToggleControlAndFlag(CheckBox16, Panel14, _dendroStructure.Legend.SLab(n).ShowVertSpace)
+               PlotRenderer3.ToggleControlAndFlag(CheckBox16, Panel14, _dendroStructure.Legend.SymbolLabels(n).ShowVertSpace)
 
             Case CheckBox29.Name
                Dim n As Integer = _dendroStructure.Legend.GroupOrder(CheckedListBox21.SelectedIndex + 1)
-               PlotRenderer3.ToggleControlAndFlag(CheckBox29, Panel27, _dendroStructure.Legend.GLab(n).CustomTitle)
+               PlotRenderer3.ToggleControlAndFlag(CheckBox29, Panel27, _dendroStructure.Legend.GroupLabels(n).CustomTitle)
 
             Case CheckBox362.Name
                Dim n As Integer = _vLabIndexMap(CheckedListBox20.SelectedIndex + 1)
-               PlotRenderer3.ToggleControlAndFlag(CheckBox362, Panel32, _dendroStructure.Legend.VLab(n).CustomTitle)
+               PlotRenderer3.ToggleControlAndFlag(CheckBox362, Panel32, _dendroStructure.Legend.ValueLabels2(n).CustomTitle)
 
             Case CheckBox41.Name
                Dim n As Integer = _rowClusterIds(CheckedListBox19.SelectedIndex + 1)
-               PlotRenderer3.ToggleControlAndFlag(CheckBox41, Panel37, _dendroStructure.Legend.SLab(n).CustomTitle)
+               PlotRenderer3.ToggleControlAndFlag(CheckBox41, Panel37, _dendroStructure.Legend.SymbolLabels(n).CustomTitle)
 
             Case CheckBoxSlot33.Name
                ' One checkbox governs two panels at once here, and both follow the ShowGroups
@@ -246,47 +246,47 @@ Partial Public NotInheritable Class DblDendroFrm
 
             Case CheckBox76.Name
                Dim n As Integer = _dendroStructure.Legend.GroupOrder(CheckedListBox21.SelectedIndex + 1)
-               PlotRenderer3.ToggleControlAndFlag(CheckBox76, Panel100, _dendroStructure.Legend.GLab(n).CustomFont)
+               PlotRenderer3.ToggleControlAndFlag(CheckBox76, Panel100, _dendroStructure.Legend.GroupLabels(n).CustomFont)
 
             Case CheckBox74.Name
                Dim n As Integer = _dendroStructure.Legend.GroupOrder(CheckedListBox21.SelectedIndex + 1)
-               PlotRenderer3.ToggleControlAndFlag(CheckBox74, Panel1022, _dendroStructure.Legend.GLab(n).CustomLabel)
+               PlotRenderer3.ToggleControlAndFlag(CheckBox74, Panel1022, _dendroStructure.Legend.GroupLabels(n).CustomLabel)
 
             Case CheckBox78.Name
                Dim n As Integer = _dendroStructure.Legend.GroupOrder(CheckedListBox21.SelectedIndex + 1)
-               PlotRenderer3.ToggleControlAndFlag(CheckBox78, Panel98, _dendroStructure.Legend.GLab(n).CustomLayout)
+               PlotRenderer3.ToggleControlAndFlag(CheckBox78, Panel98, _dendroStructure.Legend.GroupLabels(n).CustomLayout)
 
             Case CheckBoxSlot29.Name
                Dim n As Integer = _dendroStructure.Legend.GroupOrder(CheckedListBox21.SelectedIndex + 1)
-               PlotRenderer3.ToggleControlAndFlag(CheckBoxSlot29, PanelSlot30, _dendroStructure.Legend.GLab(n).CustomSize)
+               PlotRenderer3.ToggleControlAndFlag(CheckBoxSlot29, PanelSlot30, _dendroStructure.Legend.GroupLabels(n).CustomSize)
 
             Case CheckBox42.Name
                Dim n As Integer = _vLabIndexMap(CheckedListBox20.SelectedIndex + 1)
-               PlotRenderer3.ToggleControlAndFlag(CheckBox42, VLabCustomFontPanel, _dendroStructure.Legend.VLab(n).CustomFont)
+               PlotRenderer3.ToggleControlAndFlag(CheckBox42, VLabCustomFontPanel, _dendroStructure.Legend.ValueLabels2(n).CustomFont)
 
             Case CheckBox35.Name
                Dim n As Integer = _vLabIndexMap(CheckedListBox20.SelectedIndex + 1)
-               PlotRenderer3.ToggleControlAndFlag(CheckBox35, Panel6, _dendroStructure.Legend.VLab(n).CustomLayout)
+               PlotRenderer3.ToggleControlAndFlag(CheckBox35, Panel6, _dendroStructure.Legend.ValueLabels2(n).CustomLayout)
 
             Case VLabCustomWidthCB.Name
                Dim n As Integer = _vLabIndexMap(CheckedListBox20.SelectedIndex + 1)
-               PlotRenderer3.ToggleControlAndFlag(VLabCustomWidthCB, Panel5, _dendroStructure.Legend.VLab(n).CustomWidth)
+               PlotRenderer3.ToggleControlAndFlag(VLabCustomWidthCB, Panel5, _dendroStructure.Legend.ValueLabels2(n).CustomWidth)
 
             Case VLabCustomLengthCB.Name
                Dim n As Integer = _vLabIndexMap(CheckedListBox20.SelectedIndex + 1)
-               PlotRenderer3.ToggleControlAndFlag(VLabCustomLengthCB, VLabCustomLengthPanel, _dendroStructure.Legend.VLab(n).CustomLength)
+               PlotRenderer3.ToggleControlAndFlag(VLabCustomLengthCB, VLabCustomLengthPanel, _dendroStructure.Legend.ValueLabels2(n).CustomLength)
 
             Case SLabCustomFontCB.Name
                Dim n As Integer = _rowClusterIds(CheckedListBox19.SelectedIndex + 1)
-               PlotRenderer3.ToggleControlAndFlag(SLabCustomFontCB, Panel13, _dendroStructure.Legend.SLab(n).CustomFont)
+               PlotRenderer3.ToggleControlAndFlag(SLabCustomFontCB, Panel13, _dendroStructure.Legend.SymbolLabels(n).CustomFont)
 
             Case SLabCustomLayoutCB.Name
                Dim n As Integer = _rowClusterIds(CheckedListBox19.SelectedIndex + 1)
-               PlotRenderer3.ToggleControlAndFlag(SLabCustomLayoutCB, Panel122, _dendroStructure.Legend.SLab(n).CustomLayout)
+               PlotRenderer3.ToggleControlAndFlag(SLabCustomLayoutCB, Panel122, _dendroStructure.Legend.SymbolLabels(n).CustomLayout)
 
             Case CheckBoxSlot38.Name
                Dim n As Integer = _rowClusterIds(CheckedListBox19.SelectedIndex + 1)
-               PlotRenderer3.ToggleControlAndFlag(CheckBoxSlot38, PanelSlot35, _dendroStructure.Legend.SLab(n).CustomSize)
+               PlotRenderer3.ToggleControlAndFlag(CheckBoxSlot38, PanelSlot35, _dendroStructure.Legend.SymbolLabels(n).CustomSize)
 
             Case CheckBox162.Name
                ' Title1 and Title2 each hold entries 0 to 3, and each entry is switched

@@ -411,27 +411,27 @@ Partial Public NotInheritable Class DblDendroFrm
                 Case GetButton622().Name
                     _dataCount = 18
                     Btn = GetButton622()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.GLab(0).TxT, StringTable.ReadString(49581), _formType)
+                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), _formType)
                     SetButton63(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButton72().Name
                     _dataCount = 19
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), _dendroStructure.Legend.GLab(0).TxT, _formType)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), _dendroStructure.Legend.GroupLabels(0).TxT, _formType)
                 Case GetButton64().Name
                     _dataCount = 20
                     ' List row r maps to GroupOrder(r + 1). Entry 0 (GLab(0)) is edited only by
                     ' its own two buttons. If SelectedIndex is -1, the lookup uses entry 0.
                     Dim GroupNum As Integer = _dendroStructure.Legend.GroupOrder(GetCheckedListBox21().SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & GroupNum.ToString() & StringTable.ReadString(49740), _dendroStructure.Legend.GLab(GroupNum).TxT, _formType)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & GroupNum.ToString() & StringTable.ReadString(49740), _dendroStructure.Legend.GroupLabels(GroupNum).TxT, _formType)
                 Case GetGroupLabelButton().Name
                     _dataCount = 21
                     Dim GroupNum As Integer = _dendroStructure.Legend.GroupOrder(GetCheckedListBox21().SelectedIndex + 1)
                     Btn = GetGroupLabelButton()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.GLab(GroupNum).TxT, StringTable.ReadString(49713) & GroupNum.ToString() & StringTable.ReadString(49767), _formType)
+                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.GroupLabels(GroupNum).TxT, StringTable.ReadString(49713) & GroupNum.ToString() & StringTable.ReadString(49767), _formType)
                     SetGroupLabelButton(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButton2().Name
                     _dataCount = 26
                     Btn = GetButton2()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.VLab(0).TxT, StringTable.ReadString(49932), _formType)
+                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), _formType)
                     SetButton2(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButton6().Name
                     _dataCount = 27
@@ -439,19 +439,19 @@ Partial Public NotInheritable Class DblDendroFrm
                     ' + 1. VLab(0) has its own buttons.
                     Dim LabNum As Integer = _vLabIndexMap(GetCheckedListBox20().SelectedIndex + 1)
                     Btn = GetButton6()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.VLab(LabNum).TxT, StringTable.ReadString(50023) & LabNum.ToString() & StringTable.ReadString(49767), _formType)
+                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.ValueLabels2(LabNum).TxT, StringTable.ReadString(50023) & LabNum.ToString() & StringTable.ReadString(49767), _formType)
                     SetButton62(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButton1().Name
                     _dataCount = 28
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), _dendroStructure.Legend.VLab(0).TxT, _formType)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), _dendroStructure.Legend.ValueLabels2(0).TxT, _formType)
                 Case GetButton5().Name
                     _dataCount = 29
                     Dim LabNum As Integer = _vLabIndexMap(GetCheckedListBox20().SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & LabNum.ToString() & StringTable.ReadString(49740), _dendroStructure.Legend.VLab(LabNum).TxT, _formType)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & LabNum.ToString() & StringTable.ReadString(49740), _dendroStructure.Legend.ValueLabels2(LabNum).TxT, _formType)
                 Case GetButton4().Name
                     _dataCount = 30
                     Btn = GetButton4()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.SLab(0).TxT, StringTable.ReadString(50121), _formType)
+                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), _formType)
                     SetButton4(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButton8().Name
                     _dataCount = 31
@@ -459,45 +459,45 @@ Partial Public NotInheritable Class DblDendroFrm
                     ' r + 1. SLab(0) has its own buttons.
                     Dim SymNum As Integer = _rowClusterIds(GetCheckedListBox19().SelectedIndex + 1)
                     Btn = GetButton8()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.SLab(SymNum).TxT, StringTable.ReadString(50216) & SymNum.ToString() & StringTable.ReadString(49767), _formType)
+                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.SymbolLabels(SymNum).TxT, StringTable.ReadString(50216) & SymNum.ToString() & StringTable.ReadString(49767), _formType)
                     SetButton8(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButton3().Name
                     _dataCount = 32
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), _dendroStructure.Legend.SLab(0).TxT, _formType)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), _dendroStructure.Legend.SymbolLabels(0).TxT, _formType)
                 Case GetButton7().Name
                     _dataCount = 33
                     Dim SymNum As Integer = _rowClusterIds(GetCheckedListBox19().SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & SymNum.ToString() & StringTable.ReadString(49740), _dendroStructure.Legend.SLab(SymNum).TxT, _formType)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & SymNum.ToString() & StringTable.ReadString(49740), _dendroStructure.Legend.SymbolLabels(SymNum).TxT, _formType)
                 Case GetButton312().Name
                     _dataCount = 35
                     Dim GroupNum As Integer = _dendroStructure.Legend.GroupOrder(GetCheckedListBox21().SelectedIndex + 1)
                     Btn = GetButton312()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.GLab(GroupNum).Title, StringTable.ReadString(50322), _formType)
+                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.GroupLabels(GroupNum).Title, StringTable.ReadString(50322), _formType)
                     SetButton31(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButton30().Name
                     _dataCount = 36
                     Dim GroupNum As Integer = _dendroStructure.Legend.GroupOrder(GetCheckedListBox21().SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & GroupNum.ToString() & StringTable.ReadString(50403), _dendroStructure.Legend.GLab(GroupNum).Title, _formType)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & GroupNum.ToString() & StringTable.ReadString(50403), _dendroStructure.Legend.GroupLabels(GroupNum).Title, _formType)
                 Case GetButton34().Name
                     _dataCount = 39
                     Dim LabNum As Integer = _vLabIndexMap(GetCheckedListBox20().SelectedIndex + 1)
                     Btn = GetButton34()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.VLab(LabNum).Title, StringTable.ReadString(50526), _formType)
+                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.ValueLabels2(LabNum).Title, StringTable.ReadString(50526), _formType)
                     SetButton34(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButton33().Name
                     _dataCount = 40
                     Dim LabNum As Integer = _vLabIndexMap(GetCheckedListBox20().SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) & LabNum.ToString() & StringTable.ReadString(50403), _dendroStructure.Legend.VLab(LabNum).Title, _formType)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) & LabNum.ToString() & StringTable.ReadString(50403), _dendroStructure.Legend.ValueLabels2(LabNum).Title, _formType)
                 Case GetButton392().Name
                     _dataCount = 41
                     Dim SymNum As Integer = _rowClusterIds(GetCheckedListBox19().SelectedIndex + 1)
                     Btn = GetButton34()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.SLab(SymNum).Title, StringTable.ReadString(50526), _formType)
+                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.SymbolLabels(SymNum).Title, StringTable.ReadString(50526), _formType)
                     SetButton34(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButton38().Name
                     _dataCount = 42
                     Dim SymNum As Integer = _rowClusterIds(GetCheckedListBox19().SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & SymNum.ToString() & StringTable.ReadString(50403), _dendroStructure.Legend.SLab(SymNum).Title, _formType)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & SymNum.ToString() & StringTable.ReadString(50403), _dendroStructure.Legend.SymbolLabels(SymNum).Title, _formType)
                 Case GetButton382().Name
                     _dataCount = 201
                     Btn = GetButton382()
@@ -615,20 +615,20 @@ Partial Public NotInheritable Class DblDendroFrm
                     Dim Temp1(NumOld) As LegendStructures.LegendGroupType
                     Dim i, k As Integer
                     For i = 0 To _dendroStructure.Legend.NumVLab
-                        Temp1(i) = CType(_dendroStructure.Legend.VLab(i).Clone, LegendStructures.LegendGroupType)
+                        Temp1(i) = CType(_dendroStructure.Legend.ValueLabels2(i).Clone, LegendStructures.LegendGroupType)
                     Next i
                     _dendroStructure.Legend.NumVLab = _dendroStructure.NumLines + _dendroStructure.NumExtraLines
                     ' ReDim without Preserve throws away every VLab entry, so all of them are
                     ' cloned into Temp1 first and written back by the two loops below.
-                    ReDim _dendroStructure.Legend.VLab(_dendroStructure.Legend.NumVLab)
+                    ReDim _dendroStructure.Legend.ValueLabels2(_dendroStructure.Legend.NumVLab)
                     i = 0
                     ' Entries below the new NumLines keep their index. The slot at NumLines is the
                     ' new line's entry and is built fresh by ConfigureLegendGroup with kind 3.
                     For k = 0 To _dendroStructure.NumLines
                         If k < _dendroStructure.NumLines Then
-                            _dendroStructure.Legend.VLab(k) = CType(Temp1(k).Clone, LegendStructures.LegendGroupType)
+                            _dendroStructure.Legend.ValueLabels2(k) = CType(Temp1(k).Clone, LegendStructures.LegendGroupType)
                         Else
-                            PlotRenderer3.ConfigureLegendGroup(3, _dendroStructure.NumLines, _dendroStructure.Legend.VLab(k))
+                            PlotRenderer3.ConfigureLegendGroup(3, _dendroStructure.NumLines, _dendroStructure.Legend.ValueLabels2(k))
                         End If
                         i += 1
                     Next
@@ -636,7 +636,7 @@ Partial Public NotInheritable Class DblDendroFrm
                     ' going from 2 to 3 with 2 extra lines gives NumVLab 5: indices 0 to 2 are
                     ' copied as they are, 3 is new, and 4 and 5 come from old 3 and 4.
                     For k = 1 To _dendroStructure.NumExtraLines
-                        _dendroStructure.Legend.VLab(k + _dendroStructure.NumLines) = CType(Temp1(k + _dendroStructure.NumLines - 1).Clone, LegendStructures.LegendGroupType)
+                        _dendroStructure.Legend.ValueLabels2(k + _dendroStructure.NumLines) = CType(Temp1(k + _dendroStructure.NumLines - 1).Clone, LegendStructures.LegendGroupType)
                     Next
                     ' List row r shows entry r + 1, so NumLines - 1 is the row of the line just
                     ' added.
@@ -649,7 +649,7 @@ Partial Public NotInheritable Class DblDendroFrm
                     ' so each legend entry stays paired with its line.
                     If _dendroStructure.NumLines > 1 And DelG >= 0 Then
                         PlotFormFactory.RemoveArrayItem(_dendroStructure.NumLines, DelG, _dendroStructure.Line)
-                        PlotFormFactory.RemoveArrayItem(_dendroStructure.Legend.NumVLab, DelG, _dendroStructure.Legend.VLab)
+                        PlotFormFactory.RemoveArrayItem(_dendroStructure.Legend.NumVLab, DelG, _dendroStructure.Legend.ValueLabels2)
                         FillLineList(_dendroStructure.NumLines - 1)
                         FillLegendLabels(_dendroStructure.NumLines - 1)
                     End If
@@ -700,8 +700,8 @@ Partial Public NotInheritable Class DblDendroFrm
                     ' NumSLab is kept equal to NumRefs. The new label is built by
                     ' ConfigureLegendGroup with kind 4, while line entries use kind 3.
                     _dendroStructure.Legend.NumSLab = _dendroStructure.ExtraSymbols.NumRefs
-                    ReDim Preserve _dendroStructure.Legend.SLab(_dendroStructure.ExtraSymbols.NumRefs)
-                    PlotRenderer3.ConfigureLegendGroup(4, _dendroStructure.ExtraSymbols.NumRefs, _dendroStructure.Legend.SLab(_dendroStructure.ExtraSymbols.NumRefs))
+                    ReDim Preserve _dendroStructure.Legend.SymbolLabels(_dendroStructure.ExtraSymbols.NumRefs)
+                    PlotRenderer3.ConfigureLegendGroup(4, _dendroStructure.ExtraSymbols.NumRefs, _dendroStructure.Legend.SymbolLabels(_dendroStructure.ExtraSymbols.NumRefs))
                     FillSymbolGroupList(G1)
                     FillSymbolRefList(_dendroStructure.ExtraSymbols.NumRefs)
                 ' G counts the groups before removal, so G2 clamps the reselected row to the last
@@ -722,7 +722,7 @@ Partial Public NotInheritable Class DblDendroFrm
                         PlotFormFactory.RemoveArrayItem(_dendroStructure.ExtraSymbols.NumGroups, G1, _dendroStructure.ExtraSymbols.Group)
                         PlotFormFactory.RemoveArrayItem(_dendroStructure.ExtraSymbols.NumRefs, G1, _dendroStructure.ExtraSymbols.Ref)
                         PlotFormFactory.RemoveArrayItem(G, G1, _dendroStructure.ExtraSymbols.Value)
-                        PlotFormFactory.RemoveArrayItem(_dendroStructure.Legend.NumSLab, G1, _dendroStructure.Legend.SLab)
+                        PlotFormFactory.RemoveArrayItem(_dendroStructure.Legend.NumSLab, G1, _dendroStructure.Legend.SymbolLabels)
                         FillSymbolGroupList(G2)
                         FillSymbolRefList(G2)
                     End If

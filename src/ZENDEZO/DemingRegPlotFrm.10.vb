@@ -86,33 +86,33 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                 ' The list shows groups in display order, and GroupOrder turns the list position
                 ' into the GLab index.
                 Dim g As Integer = Plot.Legend.GroupOrder(GetCheckedListBox04().SelectedIndex + 1)
-                Plot.Legend.GLab(g).TxT.Text = CType(GetTextBox10(), TextBox).Text
+                Plot.Legend.GroupLabels(g).TxT.Text = CType(GetTextBox10(), TextBox).Text
 
             Case CType(GetTextBoxNc1(), Control).Name
                 ' GroupIndexes maps the list position to the TLab entry, the same way _indexArrayC
                 ' and _indexArrayB do for VLab and SLab.
-                With Plot.Legend.TLab(GroupIndexes(GetCheckedListBox01().SelectedIndex + 1))
+                With Plot.Legend.TextLabels(GroupIndexes(GetCheckedListBox01().SelectedIndex + 1))
                     .CombiningText = CType(GetTextBoxNc1(), TextBox).Text
                 End With
 
             Case CType(ReadTextBox41(), Control).Name
-                Plot.Legend.VLab(_indexArrayC(GetCheckedListBox03().SelectedIndex + 1)).TxT.Text = CType(ReadTextBox41(), TextBox).Text
+                Plot.Legend.ValueLabels2(_indexArrayC(GetCheckedListBox03().SelectedIndex + 1)).TxT.Text = CType(ReadTextBox41(), TextBox).Text
 
             Case CType(ReadTextBox42(), Control).Name
-                Plot.Legend.SLab(_indexArrayB(GetCheckedListBox02().SelectedIndex + 1)).TxT.Text = CType(ReadTextBox42(), TextBox).Text
+                Plot.Legend.SymbolLabels(_indexArrayB(GetCheckedListBox02().SelectedIndex + 1)).TxT.Text = CType(ReadTextBox42(), TextBox).Text
 
             Case CType(GetTextBox01(), Control).Name  ''''group legend title 
                 Dim g As Integer = Plot.Legend.GroupOrder(GetCheckedListBox04().SelectedIndex + 1)
-                Plot.Legend.GLab(g).Title.Text = CType(GetTextBox01(), TextBox).Text
+                Plot.Legend.GroupLabels(g).Title.Text = CType(GetTextBox01(), TextBox).Text
 
             Case CType(GetTextBox02(), Control).Name
-                Plot.Legend.TLab(GroupIndexes(GetCheckedListBox01().SelectedIndex + 1)).Title.Text = CType(GetTextBox02(), TextBox).Text
+                Plot.Legend.TextLabels(GroupIndexes(GetCheckedListBox01().SelectedIndex + 1)).Title.Text = CType(GetTextBox02(), TextBox).Text
 
             Case CType(GetTextBox03(), Control).Name
-                Plot.Legend.VLab(_indexArrayC(GetCheckedListBox03().SelectedIndex + 1)).Title.Text = CType(GetTextBox03(), TextBox).Text
+                Plot.Legend.ValueLabels2(_indexArrayC(GetCheckedListBox03().SelectedIndex + 1)).Title.Text = CType(GetTextBox03(), TextBox).Text
 
             Case CType(GetTextBox04(), Control).Name
-                Plot.Legend.SLab(_indexArrayB(GetCheckedListBox02().SelectedIndex + 1)).Title.Text = CType(GetTextBox04(), TextBox).Text
+                Plot.Legend.SymbolLabels(_indexArrayB(GetCheckedListBox02().SelectedIndex + 1)).Title.Text = CType(GetTextBox04(), TextBox).Text
 
             ' Any other box rebuilds the label list for the selected group instead of storing its
             ' text.

@@ -102,44 +102,44 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 			ElseIf item = GetSpinBox68().Name Then
 				Plot.Legend.ShiftH = GetSpinBox68().Value
 			ElseIf item = GetSpinBoxNc10().Name Then
-				Plot.Legend.SLab(0).SymbolSize = GetSpinBoxNc10().Value
+				Plot.Legend.SymbolLabels(0).SymbolSize = GetSpinBoxNc10().Value
 			ElseIf item = GetSpinBoxNc9().Name Then
 				' Legend label index 0 is set by its own spinners. A list selection reaches its
 				' entry through _indexArrayB at SelectedIndex + 1, so the array's first used slot
 				' is 1.
-				Plot.Legend.SLab(_indexArrayB(GetCheckedListBox02().SelectedIndex + 1)).SymbolSize = GetSpinBoxNc9().Value
+				Plot.Legend.SymbolLabels(_indexArrayB(GetCheckedListBox02().SelectedIndex + 1)).SymbolSize = GetSpinBoxNc9().Value
 			ElseIf item = GetSpinBox15().Name Then
-				Plot.Legend.GLab(0).SymbolSize = GetSpinBox15().Value
+				Plot.Legend.GroupLabels(0).SymbolSize = GetSpinBox15().Value
 			ElseIf item = GetSpinBox35().Name Then
 				' GroupOrder turns the selected list position into a group number before GLab is
 				' indexed.
 				gn = Plot.Legend.GroupOrder(GetCheckedListBox04().SelectedIndex + 1)
-				Plot.Legend.GLab(gn).SymbolSize = GetSpinBox35().Value
+				Plot.Legend.GroupLabels(gn).SymbolSize = GetSpinBox35().Value
 			ElseIf item = GetSpinBox01().Name Then
 				TestItem = Plot.Legend.GroupOrder(GetCheckedListBox04().SelectedIndex + 1)
-				Plot.Legend.GLab(TestItem).VerticalSpace = GetSpinBox01().Value
+				Plot.Legend.GroupLabels(TestItem).VerticalSpace = GetSpinBox01().Value
 			ElseIf item = GetSpinBox02().Name Then
-				Plot.Legend.TLab(GroupIndexes(GetCheckedListBox01().SelectedIndex + 1)).VerticalSpace = GetSpinBox02().Value
+				Plot.Legend.TextLabels(GroupIndexes(GetCheckedListBox01().SelectedIndex + 1)).VerticalSpace = GetSpinBox02().Value
 			ElseIf item = GetSpinBox03().Name Then
-				Plot.Legend.VLab(_indexArrayC(GetCheckedListBox03().SelectedIndex + 1)).VerticalSpace = GetSpinBox03().Value
+				Plot.Legend.ValueLabels2(_indexArrayC(GetCheckedListBox03().SelectedIndex + 1)).VerticalSpace = GetSpinBox03().Value
 			ElseIf item = GetSpinBox04().Name Then
-				Plot.Legend.SLab(_indexArrayB(GetCheckedListBox02().SelectedIndex + 1)).VerticalSpace = GetSpinBox04().Value
+				Plot.Legend.SymbolLabels(_indexArrayB(GetCheckedListBox02().SelectedIndex + 1)).VerticalSpace = GetSpinBox04().Value
 			ElseIf item = GetSpinBox5().Name Then
-				Plot.Legend.TLab(0).Width = GetSpinBox5().Value
+				Plot.Legend.TextLabels(0).Width = GetSpinBox5().Value
 			ElseIf item = GetSpinBox24().Name Then
-				Plot.Legend.TLab(GroupIndexes(GetCheckedListBox01().SelectedIndex + 1)).Width = GetSpinBox24().Value
+				Plot.Legend.TextLabels(GroupIndexes(GetCheckedListBox01().SelectedIndex + 1)).Width = GetSpinBox24().Value
 			ElseIf item = GetSpinBox4().Name Then
-				Plot.Legend.TLab(0).Length = GetSpinBox4().Value
+				Plot.Legend.TextLabels(0).Length = GetSpinBox4().Value
 			ElseIf item = GetSpinBox32().Name Then
-				Plot.Legend.TLab(GroupIndexes(GetCheckedListBox01().SelectedIndex + 1)).Length = GetSpinBox32().Value
+				Plot.Legend.TextLabels(GroupIndexes(GetCheckedListBox01().SelectedIndex + 1)).Length = GetSpinBox32().Value
 			ElseIf item = ReadSpinBox22().Name Then
-				Plot.Legend.VLab(0).Width = ReadSpinBox22().Value
+				Plot.Legend.ValueLabels2(0).Width = ReadSpinBox22().Value
 			ElseIf item = ReadSpinBox09().Name Then
-				Plot.Legend.VLab(_indexArrayC(GetCheckedListBox03().SelectedIndex + 1)).Width = ReadSpinBox09().Value
+				Plot.Legend.ValueLabels2(_indexArrayC(GetCheckedListBox03().SelectedIndex + 1)).Width = ReadSpinBox09().Value
 			ElseIf item = ReadSpinBox24().Name Then
-				Plot.Legend.VLab(0).Length = ReadSpinBox24().Value
+				Plot.Legend.ValueLabels2(0).Length = ReadSpinBox24().Value
 			ElseIf item = ReadSpinBox07().Name Then
-				Plot.Legend.VLab(_indexArrayC(GetCheckedListBox03().SelectedIndex + 1)).Length = ReadSpinBox07().Value
+				Plot.Legend.ValueLabels2(_indexArrayC(GetCheckedListBox03().SelectedIndex + 1)).Length = ReadSpinBox07().Value
 			ElseIf item = GetSpinBox17().Name Then
 				Plot.PD.Margin(2) = GetSpinBox17().Value
 			ElseIf item = GetSpinBox22().Name Then

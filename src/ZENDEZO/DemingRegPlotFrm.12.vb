@@ -156,13 +156,13 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                 ' nothing selected, GroupIndexes(0) is read.
                 nIndex = GetCheckedListBox01().SelectedIndex + 1
                 nI = GroupIndexes(nIndex)
-                With Plot.Legend.TLab(nI)
+                With Plot.Legend.TextLabels(nI)
                     .ShowSymbols = GetLegendComboBox6().SelectedIndex
                 End With
             Case GetLegendComboBox7().Name
                 nIndex = GetCheckedListBox01().SelectedIndex + 1
                 nI = GroupIndexes(nIndex)
-                With Plot.Legend.TLab(nI)
+                With Plot.Legend.TextLabels(nI)
                     .LabelOrder = GetLegendComboBox7().SelectedIndex
                 End With
             Case GetComboBoxNc9().Name

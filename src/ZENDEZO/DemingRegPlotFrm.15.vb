@@ -25,13 +25,13 @@ Partial Public Class DemingRegPlotFrm
       ' The checked state is written into Show before the other settings are copied to the
       ' controls. The settings panel is enabled only for shown groups.
       If Not GroupOn Then
-         Plot.Legend.GLab(PlotCount).Show = 0
+         Plot.Legend.GroupLabels(PlotCount).Show = 0
          GetPanel16().Enabled = False
       Else
-         Plot.Legend.GLab(PlotCount).Show = 1
+         Plot.Legend.GroupLabels(PlotCount).Show = 1
          GetPanel16().Enabled = True
       End If
-      With Plot.Legend.GLab(PlotCount)
+      With Plot.Legend.GroupLabels(PlotCount)
          If .CustomFont = 0 Then
             GetCheckBox22().Checked = False
          Else
@@ -167,7 +167,7 @@ Partial Public Class DemingRegPlotFrm
          ' down.
          ChartHelpers.FillComboFromDelimited(TextOptions, ninfo(position - 1))
          SetComboBox42(CType(TextOptions, RenlevoControls.ComboBoxNC))
-         With Plot.Legend.TLab(position)
+         With Plot.Legend.TextLabels(position)
             If Not GroupOn Then
                .Show = 0
                GetPanel154().Enabled = False
@@ -240,7 +240,7 @@ Partial Public Class DemingRegPlotFrm
       ' Only positions 1 to NumVLab map to a vertical label. A 0 from _indexArrayC leaves the
       ' controls as they were.
       If (position <= Plot.Legend.NumVLab) And (position > 0) Then
-         With Plot.Legend.VLab(position)
+         With Plot.Legend.ValueLabels2(position)
             ' Here the panel follows the stored Show flag, and the checked state of the list row
             ' is not written back.
             If .Show = 0 Then
@@ -301,7 +301,7 @@ Partial Public Class DemingRegPlotFrm
       ' Same range rule as for vertical labels, but here the checked state of the row is written
       ' into Show.
       If (position <= Plot.Legend.NumSLab) And (position > 0) Then
-         With Plot.Legend.SLab(position)
+         With Plot.Legend.SymbolLabels(position)
             If Not GroupOn Then
                .Show = 0
                ReadPanel30().Enabled = False

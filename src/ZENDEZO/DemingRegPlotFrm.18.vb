@@ -116,7 +116,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
             If Plot.Line(I).Active = 1 Then
                 Cntr += 1
                 _indexArrayC(Cntr) = I
-                If Plot.Legend.VLab(I).Show = 0 Then
+                If Plot.Legend.ValueLabels2(I).Show = 0 Then
                     C = False
                 Else
                     C = True
@@ -130,12 +130,12 @@ Partial Public NotInheritable Class DemingRegPlotFrm
             Cntr += 1
             _indexArrayC(Cntr) = J
 
-            If Plot.Legend.VLab(J).Show = 0 Then
+            If Plot.Legend.ValueLabels2(J).Show = 0 Then
                 C = False
             Else
                 C = True
             End If
-            GetCheckedListBox03.Items.Add(Plot.Legend.VLab(J).RefLineLabel, C)
+            GetCheckedListBox03.Items.Add(Plot.Legend.ValueLabels2(J).RefLineLabel, C)
         Next
         If Cntr > 0 Then
             GetCheckedListBox03.SelectedIndex = 0
@@ -165,7 +165,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 
             St = StringTable.ReadString(62041) & Plot.Legend.GroupOrder(I).ToString
             C = True
-            If Plot.Legend.GLab(Plot.Legend.GroupOrder(I)).Show = 0 Then C = False
+            If Plot.Legend.GroupLabels(Plot.Legend.GroupOrder(I)).Show = 0 Then C = False
             GetCheckedListBox04.Items.Add(St, C)
         Next
         GetCheckedListBox04.SelectedIndex = g
@@ -199,7 +199,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
             If Plot.ExtraSymbols.Ref(I).Active Then
                 Cntr += 1
                 _indexArrayB(Cntr) = I
-                C = If(Plot.Legend.SLab(I).Show = 0, False, True)
+                C = If(Plot.Legend.SymbolLabels(I).Show = 0, False, True)
                 GetCheckedListBox02.Items.Add(StringTable.ReadString(62054) & I.ToString, C)
             End If
         Next

@@ -37,7 +37,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
             count += 1
             GroupIndexes(count) = 1
             ' A nonzero Show value in the legend label means the item starts checked.
-            If Plot.Legend.TLab(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
+            If Plot.Legend.TextLabels(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
             ' Plot subtypes 32 and 33 use a different caption for the same line type.
             If _plotInput.SPL.PlotSubType = 32 Or _plotInput.SPL.PlotSubType = 33 Then
                 GetCheckedListBox01().Items.Add(StringTable.ReadString(156837), TempChoice)
@@ -49,126 +49,126 @@ Partial Public NotInheritable Class DemingRegPlotFrm
         If Plot.DemingResidLine.Active <> 0 Then
             count += 1
             GroupIndexes(count) = 2
-            If Plot.Legend.TLab(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
+            If Plot.Legend.TextLabels(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
             GetCheckedListBox01().Items.Add(StringTable.ReadString(14010), TempChoice)
         End If
 
         If Plot.DemingCLMeanLine.Active <> 0 Then
             count += 1
             GroupIndexes(count) = 3
-            If Plot.Legend.TLab(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
+            If Plot.Legend.TextLabels(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
             GetCheckedListBox01().Items.Add(StringTable.ReadString(13590), TempChoice)
         End If
 
         If Plot.RegLine.Active <> 0 Then
             count += 1
             GroupIndexes(count) = 4
-            If Plot.Legend.TLab(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
+            If Plot.Legend.TextLabels(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
             GetCheckedListBox01().Items.Add(StringTable.ReadString(161623), TempChoice)
         End If
 
         If Plot.CLInd.Active <> 0 Then
             count += 1
             GroupIndexes(count) = 5
-            If Plot.Legend.TLab(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
+            If Plot.Legend.TextLabels(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
             GetCheckedListBox01().Items.Add(StringTable.ReadString(161676), TempChoice)
         End If
 
         If Plot.ConBand.Active <> 0 Then
             count += 1
             GroupIndexes(count) = 6
-            If Plot.Legend.TLab(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
+            If Plot.Legend.TextLabels(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
             GetCheckedListBox01().Items.Add(StringTable.ReadString(161717), TempChoice)
         End If
 
         If Plot.CLMean.Active <> 0 Then
             count += 1
             GroupIndexes(count) = 7
-            If Plot.Legend.TLab(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
+            If Plot.Legend.TextLabels(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
             GetCheckedListBox01().Items.Add(StringTable.ReadString(161754), TempChoice)
         End If
 
         If Plot.ProbEllipse.Active <> 0 Then
             count += 1
             GroupIndexes(count) = 8
-            If Plot.Legend.TLab(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
+            If Plot.Legend.TextLabels(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
             GetCheckedListBox01().Items.Add(StringTable.ReadString(161795), TempChoice)
         End If
 
         If Plot.LinRegXY.Active <> 0 Then
             count += 1
             GroupIndexes(count) = 9
-            If Plot.Legend.TLab(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
+            If Plot.Legend.TextLabels(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
             GetCheckedListBox01().Items.Add(StringTable.ReadString(161840), TempChoice)
         End If
 
         If Plot.OrthReg.Active <> 0 Then
             count += 1
             GroupIndexes(count) = 10
-            If Plot.Legend.TLab(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
+            If Plot.Legend.TextLabels(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
             GetCheckedListBox01().Items.Add(StringTable.ReadString(63014), TempChoice)
         End If
 
         If Plot.RobRegM.Active <> 0 Then
             count += 1
             GroupIndexes(count) = 11
-            If Plot.Legend.TLab(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
+            If Plot.Legend.TextLabels(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
             GetCheckedListBox01().Items.Add(StringTable.ReadString(161893), TempChoice)
         End If
 
         If Plot.RobRegQ.Active <> 0 Then
             count += 1
             GroupIndexes(count) = 12
-            If Plot.Legend.TLab(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
+            If Plot.Legend.TextLabels(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
             GetCheckedListBox01().Items.Add(StringTable.ReadString(161948), TempChoice)
         End If
 
         If Plot.Poly.Active <> 0 Then
             count += 1
             GroupIndexes(count) = 13
-            If Plot.Legend.TLab(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
+            If Plot.Legend.TextLabels(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
             GetCheckedListBox01().Items.Add(StringTable.ReadString(12794), TempChoice)
         End If
 
         If Plot.Loess.Active <> 0 Then
             count += 1
             GroupIndexes(count) = 14
-            If Plot.Legend.TLab(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
+            If Plot.Legend.TextLabels(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
             GetCheckedListBox01().Items.Add(StringTable.ReadString(31916), TempChoice)
         End If
 
         If Plot.MedSmooth.Active <> 0 Then
             count += 1
             GroupIndexes(count) = 15
-            If Plot.Legend.TLab(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
+            If Plot.Legend.TextLabels(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
             GetCheckedListBox01().Items.Add(StringTable.ReadString(31941), TempChoice)
         End If
 
         If Plot.Spline.Active <> 0 Then
             count += 1
             GroupIndexes(count) = 16
-            If Plot.Legend.TLab(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
+            If Plot.Legend.TextLabels(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
             GetCheckedListBox01().Items.Add(StringTable.ReadString(31968), TempChoice)
         End If
 
         If Plot.ConnLine.Active <> 0 Then
             count += 1
             GroupIndexes(count) = 17
-            If Plot.Legend.TLab(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
+            If Plot.Legend.TextLabels(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
             GetCheckedListBox01().Items.Add(StringTable.ReadString(31995), TempChoice)
         End If
 
         If Plot.MeanLineVert.Active <> 0 Then
             count += 1
             GroupIndexes(count) = 18
-            If Plot.Legend.TLab(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
+            If Plot.Legend.TextLabels(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
             GetCheckedListBox01().Items.Add(StringTable.ReadString(63738), TempChoice)
         End If
 
         If Plot.MeanLineHort.Active <> 0 Then
             count += 1
             GroupIndexes(count) = 19
-            If Plot.Legend.TLab(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
+            If Plot.Legend.TextLabels(GroupIndexes(count)).Show = 0 Then TempChoice = False Else TempChoice = True
             GetCheckedListBox01().Items.Add(StringTable.ReadString(63751), TempChoice)
         End If
 
@@ -216,7 +216,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
         ' The symbol label count follows the number of extra reference symbols. Preserve keeps the
         ' labels already at indexes 0 to NumRefs.
         Plot.Legend.NumSLab = Plot.ExtraSymbols.NumRefs
-        ReDim Preserve Plot.Legend.SLab(Plot.ExtraSymbols.NumRefs)
+        ReDim Preserve Plot.Legend.SymbolLabels(Plot.ExtraSymbols.NumRefs)
 
         PopulateRefList(SymbolIndex)
 
@@ -259,19 +259,19 @@ Partial Public NotInheritable Class DemingRegPlotFrm
         ' The labels are cloned first, because the ReDim below clears VLab without Preserve.
         Dim OldVLab(SaveNumVLab) As LegendStructures.LegendGroupType
         For j = 0 To Plot.Legend.NumVLab
-            OldVLab(j) = CType(Plot.Legend.VLab(j).Clone, LegendStructures.LegendGroupType)
+            OldVLab(j) = CType(Plot.Legend.ValueLabels2(j).Clone, LegendStructures.LegendGroupType)
         Next
 
         'Save series number information
         Plot.Legend.NumVLab = Plot.NumLines + Plot.NumExtraLines
         ' Indexes run from 0 to NumLines + NumExtraLines. For example, with 3 lines and 2 extra
         ' lines, the standard labels sit at 0 to 3 and the extra labels at 4 and 5.
-        ReDim Plot.Legend.VLab(Plot.Legend.NumVLab)
+        ReDim Plot.Legend.ValueLabels2(Plot.Legend.NumVLab)
 
         'Set the standard series information
         For i = 0 To Plot.NumLines
             ' Standard series keep their old labels by position.
-            Plot.Legend.VLab(i) = CType(OldVLab(i).Clone, LegendStructures.LegendGroupType)
+            Plot.Legend.ValueLabels2(i) = CType(OldVLab(i).Clone, LegendStructures.LegendGroupType)
         Next i
         'Set the extra series information
         SeriesCount = Plot.NumLines
@@ -294,10 +294,10 @@ Partial Public NotInheritable Class DemingRegPlotFrm
             ' A value of 0 means not found, since the search starts above NumLines.
             If OldItemIndex > 0 Then
                 'This is an unused series with different attributes
-                Plot.Legend.VLab(SeriesCount) = CType(OldVLab(OldItemIndex).Clone, LegendStructures.LegendGroupType)
+                Plot.Legend.ValueLabels2(SeriesCount) = CType(OldVLab(OldItemIndex).Clone, LegendStructures.LegendGroupType)
             Else
                 'This is a new series 
-                With Plot.Legend.VLab(SeriesCount)
+                With Plot.Legend.ValueLabels2(SeriesCount)
                     .TxT.Text(1, ItemLabel)
                     .TxT.Font(1)
                     .Title.Text(1, StringTable.ReadString(50523))

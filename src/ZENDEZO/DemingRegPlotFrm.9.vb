@@ -19,7 +19,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 				' Edits the title label picked in CheckedListBox01. List positions are zero-based
 				' and GroupIndexes is read from 1, so with no selection (SelectedIndex -1) this
 				' reads GroupIndexes(0).
-				Plot.Legend.TLab(GroupIndexes(GetCheckedListBox01().SelectedIndex + 1)).TxT.Text = GetComboBox44().Text
+				Plot.Legend.TextLabels(GroupIndexes(GetCheckedListBox01().SelectedIndex + 1)).TxT.Text = GetComboBox44().Text
 			ElseIf CtrlName = GetComboBox01().Name Then
 				Plot.Axis(0).Label.Text = GetComboBox01().Text
 			ElseIf CtrlName = GroupComboBox().Name Then
@@ -128,7 +128,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 		Dim CtrlName As String = CType(d, CheckedListBox).Name
 		If CtrlName = GetCheckedListBox04().Name Then
 			With Plot
-				Dim GLabs() As LegendGroupType = .Legend.GLab
+				Dim GLabs() As LegendGroupType = .Legend.GroupLabels
 				' GroupOrder maps a list position, from 1, to the GLab entry shown there.
 				Dim indx As Integer = .Legend.GroupOrder(e.Index + 1)
 				If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
@@ -147,7 +147,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 			' Positions mapping outside 1 to NumTLab change nothing and do not redraw.
 			If Ta <= Plot.Legend.NumTLab And Ta > 0 Then
 				With Plot
-					Dim TLabs() As LegendGroupType = .Legend.TLab
+					Dim TLabs() As LegendGroupType = .Legend.TextLabels
 					If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
 						TLabs(Ta).Show = 0
 						GetPanel154().Enabled = False
@@ -165,7 +165,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 			' As above, only a VLab index from 1 to NumVLab is applied.
 			If vr <= Plot.Legend.NumVLab And vr > 0 Then
 				With Plot
-					Dim VLabs() As LegendGroupType = .Legend.VLab
+					Dim VLabs() As LegendGroupType = .Legend.ValueLabels2
 					If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
 						VLabs(vr).Show = 0
 						ReadPanel05().Enabled = False
@@ -180,7 +180,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 			Dim sl As Integer = _indexArrayB(e.Index + 1)
 			If sl <= Plot.Legend.NumSLab And sl > 0 Then
 				With Plot
-					Dim SLabs() As LegendGroupType = .Legend.SLab
+					Dim SLabs() As LegendGroupType = .Legend.SymbolLabels
 					If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
 						SLabs(sl).Show = 0
 						ReadPanel30().Enabled = False

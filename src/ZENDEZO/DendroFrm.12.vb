@@ -108,7 +108,7 @@ Partial Public NotInheritable Class DendroFrm
             If _dendro.Line(J).Active = 1 Then
                 I = I + 1
                 _vLabIndexes(I) = J
-                If _dendro.Legend.VLab(J).Show = False Then
+                If _dendro.Legend.ValueLabels2(J).Show = False Then
                     Flag = False
                 Else
                     Flag = True
@@ -120,12 +120,12 @@ Partial Public NotInheritable Class DendroFrm
         For J = _dendro.NumLines + 1 To _dendro.Legend.NumVLab
             I = I + 1
             _vLabIndexes(I) = J
-            If _dendro.Legend.VLab(J).Show = False Then
+            If _dendro.Legend.ValueLabels2(J).Show = False Then
                 Flag = False
             Else
                 Flag = True
             End If
-            CheckedListSecond.Items.Add(_dendro.Legend.VLab(J).RefLineLabel, Flag)
+            CheckedListSecond.Items.Add(_dendro.Legend.ValueLabels2(J).RefLineLabel, Flag)
         Next J
         ' A selection is made only if at least one item was added, and it is always the first
         ' item.
@@ -161,7 +161,7 @@ Partial Public NotInheritable Class DendroFrm
         For I = 1 To _dendro.Legend.NumGLab
             Y = GroupText & _dendro.Legend.GroupOrder(I).ToString
             Flag = True
-            If _dendro.Legend.GLab(_dendro.Legend.GroupOrder(I)).Show = False Then Flag = False
+            If _dendro.Legend.GroupLabels(_dendro.Legend.GroupOrder(I)).Show = False Then Flag = False
             GLNum = CheckedListThird.Items.Add(Y, Flag)
         Next I
 
@@ -202,7 +202,7 @@ Partial Public NotInheritable Class DendroFrm
             If _dendro.ExtraSymbols.Ref(I).Active Then
                 SymbNum = SymbNum + 1
                 _dendroOrderC(SymbNum) = I
-                If _dendro.Legend.SLab(I).Show = False Then
+                If _dendro.Legend.SymbolLabels(I).Show = False Then
                     B = False
                 Else
                     B = True

@@ -340,7 +340,7 @@ Partial Public NotInheritable Class DendroFrm
 
         ' Show is written into the model from the list's check state before the rest is read.
         ' Selecting a row therefore also saves whether that group is shown.
-        With _dendro.Legend.GLab(labNum)
+        With _dendro.Legend.GroupLabels(labNum)
             If show = False Then
                 .Show = 0
                 GetPanel102().Enabled = False

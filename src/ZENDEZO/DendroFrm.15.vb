@@ -14,7 +14,7 @@ Partial Public NotInheritable Class DendroFrm
         ' An out-of-range entry leaves the legend unchanged and the option controls showing the
         ' previously selected label.
         If (J <= _dendro.Legend.NumVLab) And (J > 0) Then
-            With _dendro.Legend.VLab(J)
+            With _dendro.Legend.ValueLabels2(J)
                 ' Show is stored as 0 or 1, and the option panel is enabled only while the label
                 ' is shown.
                 If Not IsChecked Then
@@ -79,7 +79,7 @@ Partial Public NotInheritable Class DendroFrm
         ' Same 1-based mapping as for the other label list, but through the order map.
         Dim J As Integer = _dendroOrderC(Index + 1)
         If (J <= _dendro.Legend.NumSLab) And (J > 0) Then
-            With _dendro.Legend.SLab(J)
+            With _dendro.Legend.SymbolLabels(J)
                 If Not IsChecked Then
                     .Show = 0
                     GetPanelEleven().Enabled = False

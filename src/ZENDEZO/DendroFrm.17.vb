@@ -264,7 +264,7 @@ Namespace ZENDEZO
 
             _dendro.Legend.NumSLab = _dendro.ExtraSymbols.NumRefs 'and legend label
             ' Preserve keeps existing labels. Slots 0 to NumRefs exist afterwards.
-            ReDim Preserve _dendro.Legend.SLab(_dendro.ExtraSymbols.NumRefs)
+            ReDim Preserve _dendro.Legend.SymbolLabels(_dendro.ExtraSymbols.NumRefs)
             PopulateSymbolList(TempIndex)
         End Sub
 
@@ -300,14 +300,14 @@ Namespace ZENDEZO
             ' carried over.
             Dim TempLabel(_dendro.Legend.NumVLab) As LegendStructures.LegendGroupType
             For i = 0 To _dendro.Legend.NumVLab
-                TempLabel(i) = _dendro.Legend.VLab(i).Clone
+                TempLabel(i) = _dendro.Legend.ValueLabels2(i).Clone
             Next i
             _dendro.Legend.NumVLab = _dendro.NumLines + _dendro.NumExtraLines
-            ReDim _dendro.Legend.VLab(_dendro.Legend.NumVLab)
+            ReDim _dendro.Legend.ValueLabels2(_dendro.Legend.NumVLab)
             ' The first NumLines + 1 entries are copied by position. This needs the old NumVLab to
             ' be at least NumLines.
             For j = 0 To _dendro.NumLines 'need to equal for all of the vlabs
-                _dendro.Legend.VLab(j) = TempLabel(j).Clone
+                _dendro.Legend.ValueLabels2(j) = TempLabel(j).Clone
             Next j
 
             NumRefLines = _dendro.NumLines
@@ -324,9 +324,9 @@ Namespace ZENDEZO
                 Next
                 NumRefLines = NumRefLines + 1
                 If Not WasFoundId <= 0 Then
-                    _dendro.Legend.VLab(NumRefLines) = TempLabel(WasFoundId).Clone
+                    _dendro.Legend.ValueLabels2(NumRefLines) = TempLabel(WasFoundId).Clone
                 Else
-                    With _dendro.Legend.VLab(NumRefLines)
+                    With _dendro.Legend.ValueLabels2(NumRefLines)
                         .TxT.SetString(1, LineTitle)
                         .TxT.SetStringNumber(1)
                         .Title.SetString(1, StringTable.ReadString(50523))

@@ -28,7 +28,7 @@ Partial Public NotInheritable Class DendroFrm
         DendroInput.SPL.NumRows = _dendro.Extents.NumRows
         DendroData.NumRows = _dendro.Extents.NumRows
 
-        DendroInput.SPL.Labels.Initialize()
+        DendroInput.SPL.Labels.LoadLabels()
         '
         '  INITIALIZE CLASS VARIABLES
         '

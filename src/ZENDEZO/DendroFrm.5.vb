@@ -227,51 +227,51 @@ Partial Public NotInheritable Class DendroFrm
                 ' e.g. SelectedIndex 2 reads GroupOrder(3). The table entry, not the list
                 ' position, selects which GLab entry is changed.
                 GL = _dendro.Legend.GroupOrder(cboGroups.SelectedIndex + 1)
-                PlotRenderer3.SetFlagFromCheckBox(chkGroupNewColumn, _dendro.Legend.GLab(GL).NewColumn)
+                PlotRenderer3.SetFlagFromCheckBox(chkGroupNewColumn, _dendro.Legend.GroupLabels(GL).NewColumn)
 
             Case chkVNewColumn.Name
 
                 ' Same shift for variable labels: SelectedIndex 0 reads _vLabIndexes(1), and that
                 ' value picks the VLab entry.
                 IVLab = _vLabIndexes(cboVariables.SelectedIndex + 1)
-                PlotRenderer3.SetFlagFromCheckBox(chkVNewColumn, _dendro.Legend.VLab(IVLab).NewColumn)
+                PlotRenderer3.SetFlagFromCheckBox(chkVNewColumn, _dendro.Legend.ValueLabels2(IVLab).NewColumn)
 
             Case chkSNewColumn.Name
 
                 ' Same shift for category labels through _dendroOrderC: SelectedIndex 0 reads
                 ' _dendroOrderC(1).
                 ISLab = _dendroOrderC(cboColCat.SelectedIndex + 1)
-                PlotRenderer3.SetFlagFromCheckBox(chkSNewColumn, _dendro.Legend.SLab(ISLab).NewColumn)
+                PlotRenderer3.SetFlagFromCheckBox(chkSNewColumn, _dendro.Legend.SymbolLabels(ISLab).NewColumn)
 
             Case chkGroupVertSpace.Name
 
                 GrL2 = _dendro.Legend.GroupOrder(cboGroups.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkGroupVertSpace, PanelGroupVertSpace, _dendro.Legend.GLab(GrL2).ShowVertSpace)
+                PlotRenderer3.ToggleControlAndFlag(chkGroupVertSpace, PanelGroupVertSpace, _dendro.Legend.GroupLabels(GrL2).ShowVertSpace)
 
             Case chkVertSpace.Name
 
                 VL = _vLabIndexes(cboVariables.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkVertSpace, PanelVertSpace, _dendro.Legend.VLab(VL).ShowVertSpace)
+                PlotRenderer3.ToggleControlAndFlag(chkVertSpace, PanelVertSpace, _dendro.Legend.ValueLabels2(VL).ShowVertSpace)
 
             Case chkSVertSpace.Name
 
                 SL = _dendroOrderC(cboColCat.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkSVertSpace, PanelSVertSpace, _dendro.Legend.SLab(SL).ShowVertSpace)
+                PlotRenderer3.ToggleControlAndFlag(chkSVertSpace, PanelSVertSpace, _dendro.Legend.SymbolLabels(SL).ShowVertSpace)
 
             Case chkGroupCustomTitle.Name
 
                 GrL3 = _dendro.Legend.GroupOrder(cboGroups.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkGroupCustomTitle, PanelGroupCustomTitle, _dendro.Legend.GLab(GrL3).CustomTitle)
+                PlotRenderer3.ToggleControlAndFlag(chkGroupCustomTitle, PanelGroupCustomTitle, _dendro.Legend.GroupLabels(GrL3).CustomTitle)
 
             Case chkVCustomTitle.Name
 
                 VL2 = _vLabIndexes(cboVariables.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkVCustomTitle, PanelVCustomTitle, _dendro.Legend.VLab(VL2).CustomTitle)
+                PlotRenderer3.ToggleControlAndFlag(chkVCustomTitle, PanelVCustomTitle, _dendro.Legend.ValueLabels2(VL2).CustomTitle)
 
             Case chkSCustomTitle.Name
 
                 SL2 = _dendroOrderC(cboColCat.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkSCustomTitle, PanelSCustomTitle, _dendro.Legend.SLab(SL2).CustomTitle)
+                PlotRenderer3.ToggleControlAndFlag(chkSCustomTitle, PanelSCustomTitle, _dendro.Legend.SymbolLabels(SL2).CustomTitle)
 
             Case chkShowGroups.Name
 
@@ -281,57 +281,57 @@ Partial Public NotInheritable Class DendroFrm
             Case chkGrouptGroupCustomFont.Name
 
                 GLFont = _dendro.Legend.GroupOrder(cboGroups.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkGrouptGroupCustomFont, PanelGroupCustomFont, _dendro.Legend.GLab(GLFont).CustomFont)
+                PlotRenderer3.ToggleControlAndFlag(chkGrouptGroupCustomFont, PanelGroupCustomFont, _dendro.Legend.GroupLabels(GLFont).CustomFont)
 
             Case chkGroupCustomLabel.Name
 
                 GLLayout = _dendro.Legend.GroupOrder(cboGroups.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkGroupCustomLabel, PanelGroupCustomLabel, _dendro.Legend.GLab(GLLayout).CustomLabel)
+                PlotRenderer3.ToggleControlAndFlag(chkGroupCustomLabel, PanelGroupCustomLabel, _dendro.Legend.GroupLabels(GLLayout).CustomLabel)
 
             Case chkGroupCustomFil.Name
 
                 GLLen = _dendro.Legend.GroupOrder(cboGroups.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkGroupCustomFil, PanelGroupCustomFillLen, _dendro.Legend.GLab(GLLen).CustomLayout)
+                PlotRenderer3.ToggleControlAndFlag(chkGroupCustomFil, PanelGroupCustomFillLen, _dendro.Legend.GroupLabels(GLLen).CustomLayout)
 
             Case chkGroupCustomSize.Name
 
                 GLSize = _dendro.Legend.GroupOrder(cboGroups.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkGroupCustomSize, PanelGroupCustomSize, _dendro.Legend.GLab(GLSize).CustomSize)
+                PlotRenderer3.ToggleControlAndFlag(chkGroupCustomSize, PanelGroupCustomSize, _dendro.Legend.GroupLabels(GLSize).CustomSize)
 
             Case chkVCustomFont.Name
 
                 VLFont = _vLabIndexes(cboVariables.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkVCustomFont, PanelVCustomFont, _dendro.Legend.VLab(VLFont).CustomFont)
+                PlotRenderer3.ToggleControlAndFlag(chkVCustomFont, PanelVCustomFont, _dendro.Legend.ValueLabels2(VLFont).CustomFont)
 
             Case chkVCustomLayout.Name
 
                 VLLayout = _vLabIndexes(cboVariables.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkVCustomLayout, PanelVCustomFillLen, _dendro.Legend.VLab(VLLayout).CustomLayout)
+                PlotRenderer3.ToggleControlAndFlag(chkVCustomLayout, PanelVCustomFillLen, _dendro.Legend.ValueLabels2(VLLayout).CustomLayout)
 
             Case chkVCustomSize.Name
 
                 VLSize = _vLabIndexes(cboVariables.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkVCustomSize, PanelVCustomSize, _dendro.Legend.VLab(VLSize).CustomWidth)
+                PlotRenderer3.ToggleControlAndFlag(chkVCustomSize, PanelVCustomSize, _dendro.Legend.ValueLabels2(VLSize).CustomWidth)
 
             Case chkVCustomLength.Name
 
                 VLLen = _vLabIndexes(cboVariables.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkVCustomLength, PanelVCustomLength, _dendro.Legend.VLab(VLLen).CustomLength)
+                PlotRenderer3.ToggleControlAndFlag(chkVCustomLength, PanelVCustomLength, _dendro.Legend.ValueLabels2(VLLen).CustomLength)
 
             Case chkSCustomFont.Name
 
                 SLFont = _dendroOrderC(cboColCat.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkSCustomFont, PanelSCustomFont, _dendro.Legend.SLab(SLFont).CustomFont)
+                PlotRenderer3.ToggleControlAndFlag(chkSCustomFont, PanelSCustomFont, _dendro.Legend.SymbolLabels(SLFont).CustomFont)
 
             Case chkSCustomLayout.Name
 
                 SLLayout = _dendroOrderC(cboColCat.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkSCustomLayout, PanelSCustomFillLayout, _dendro.Legend.SLab(SLLayout).CustomLayout)
+                PlotRenderer3.ToggleControlAndFlag(chkSCustomLayout, PanelSCustomFillLayout, _dendro.Legend.SymbolLabels(SLLayout).CustomLayout)
 
             Case chkSCustomSize.Name
 
                 SLSize = _dendroOrderC(cboColCat.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkSCustomSize, PanelSCustomSize, _dendro.Legend.SLab(SLSize).CustomSize)
+                PlotRenderer3.ToggleControlAndFlag(chkSCustomSize, PanelSCustomSize, _dendro.Legend.SymbolLabels(SLSize).CustomSize)
 
             ' Title boxes map to title slots by suffix: no suffix uses slot 2, suffix 3 uses slot
             ' 3, suffix 1 uses slot 0 and suffix 4 uses slot 1.

@@ -150,11 +150,11 @@ Namespace ZENDEZO
                         AxisHelper.EditTextLineButton(Button11, _dendro.Axis(3).Label, "", FormType)
                     Case Button4.Name
                         _chartIndex = 18
-                        AxisHelper.EditTextLineButton(Button4, _dendro.Legend.GLab(0).TxT, "", FormType)
+                        AxisHelper.EditTextLineButton(Button4, _dendro.Legend.GroupLabels(0).TxT, "", FormType)
                     Case Button6.Name
                         _chartIndex = 19
                         ' Uses entry 0 of GLab, not the selected group.
-                        AxisHelper.EditTextLine(2, 3, "", _dendro.Legend.GLab(0).TxT, FormType)
+                        AxisHelper.EditTextLine(2, 3, "", _dendro.Legend.GroupLabels(0).TxT, FormType)
                     Case Button5.Name
                         _chartIndex = 20
                         ' List rows are 0-based, and GroupOrder is read 1-based to get the GLab
@@ -162,68 +162,68 @@ Namespace ZENDEZO
                         ' SelectedIndex 1 reads GroupOrder(2). With no selection the index is -1,
                         ' which reads GroupOrder(0).
                         Ax = _dendro.Legend.GroupOrder(CheckedListThird.SelectedIndex + 1)
-                        AxisHelper.EditTextLine(2, 3, "Group" + Ax.ToString + " Symbol ", _dendro.Legend.GLab(Ax).TxT, FormType)
+                        AxisHelper.EditTextLine(2, 3, "Group" + Ax.ToString + " Symbol ", _dendro.Legend.GroupLabels(Ax).TxT, FormType)
                     Case ButtonA.Name
                         _chartIndex = 21
                         Ax = _dendro.Legend.GroupOrder(CheckedListThird.SelectedIndex + 1)
-                        AxisHelper.EditTextLineButton(ButtonA, _dendro.Legend.GLab(Ax).TxT, "Group" + Ax.ToString + " Symbol-Title ", FormType)
+                        AxisHelper.EditTextLineButton(ButtonA, _dendro.Legend.GroupLabels(Ax).TxT, "Group" + Ax.ToString + " Symbol-Title ", FormType)
                     Case Button8.Name
                         _chartIndex = 26
-                        AxisHelper.EditTextLineButton(Button8, _dendro.Legend.VLab(0).TxT, "", FormType)
+                        AxisHelper.EditTextLineButton(Button8, _dendro.Legend.ValueLabels2(0).TxT, "", FormType)
                     Case ButtonFour.Name
                         _chartIndex = 27
                         ' _vLabIndexes maps rows of CheckedListSecond to VLab indexes in the same
                         ' 1-based way.
                         Ax = _vLabIndexes(CheckedListSecond.SelectedIndex + 1)
-                        AxisHelper.EditTextLineButton(ButtonFour, _dendro.Legend.VLab(Ax).TxT, "Group" + Ax.ToString + " Symbol-Title ", FormType)
+                        AxisHelper.EditTextLineButton(ButtonFour, _dendro.Legend.ValueLabels2(Ax).TxT, "Group" + Ax.ToString + " Symbol-Title ", FormType)
                     Case Button7.Name
                         _chartIndex = 28
-                        AxisHelper.EditTextLine(2, 3, "", _dendro.Legend.VLab(0).TxT, FormType)
+                        AxisHelper.EditTextLine(2, 3, "", _dendro.Legend.ValueLabels2(0).TxT, FormType)
                     Case ButtonThree.Name
                         _chartIndex = 29
                         Ax = _vLabIndexes(CheckedListSecond.SelectedIndex + 1)
-                        AxisHelper.EditTextLine(2, 3, "Group" + Ax.ToString + " Symbol ", _dendro.Legend.VLab(Ax).TxT, FormType)
+                        AxisHelper.EditTextLine(2, 3, "Group" + Ax.ToString + " Symbol ", _dendro.Legend.ValueLabels2(Ax).TxT, FormType)
                     Case ButtonTwo.Name
                         _chartIndex = 30
-                        AxisHelper.EditTextLineButton(ButtonTwo, _dendro.Legend.SLab(0).TxT, "", FormType)
+                        AxisHelper.EditTextLineButton(ButtonTwo, _dendro.Legend.SymbolLabels(0).TxT, "", FormType)
                     Case ButtonSix.Name
                         _chartIndex = 31
                         ' _dendroOrderC maps rows of CheckedListFirst to SLab indexes.
                         Ax = _dendroOrderC(CheckedListFirst.SelectedIndex + 1)
-                        AxisHelper.EditTextLineButton(ButtonSix, _dendro.Legend.SLab(Ax).TxT, "Group" + Ax.ToString + " Symbol-Title ", FormType)
+                        AxisHelper.EditTextLineButton(ButtonSix, _dendro.Legend.SymbolLabels(Ax).TxT, "Group" + Ax.ToString + " Symbol-Title ", FormType)
                     Case ButtonOne.Name
                         _chartIndex = 32
-                        AxisHelper.EditTextLine(2, 3, "", _dendro.Legend.SLab(0).TxT, FormType)
+                        AxisHelper.EditTextLine(2, 3, "", _dendro.Legend.SymbolLabels(0).TxT, FormType)
                     Case ButtonFive.Name
                         _chartIndex = 33
                         Ax = _dendroOrderC(CheckedListFirst.SelectedIndex + 1)
-                        AxisHelper.EditTextLine(2, 3, "Group" + Ax.ToString + " Symbol ", _dendro.Legend.SLab(Ax).TxT, FormType)
+                        AxisHelper.EditTextLine(2, 3, "Group" + Ax.ToString + " Symbol ", _dendro.Legend.SymbolLabels(Ax).TxT, FormType)
 
                     Case ButtonThird.Name
                         _chartIndex = 35
                         Ax = _dendro.Legend.GroupOrder(CheckedListThird.SelectedIndex + 1)
-                        AxisHelper.EditTextLineButton(ButtonThird, _dendro.Legend.GLab(Ax).Title, "", FormType)
+                        AxisHelper.EditTextLineButton(ButtonThird, _dendro.Legend.GroupLabels(Ax).Title, "", FormType)
                     Case ButtonSecond.Name
                         _chartIndex = 36
                         Ax = _dendro.Legend.GroupOrder(CheckedListThird.SelectedIndex + 1)
-                        AxisHelper.EditTextLine(2, 3, "Group" + Ax.ToString + " Title   ", _dendro.Legend.GLab(Ax).Title, FormType)
+                        AxisHelper.EditTextLine(2, 3, "Group" + Ax.ToString + " Title   ", _dendro.Legend.GroupLabels(Ax).Title, FormType)
 
                     Case ButtonFifth.Name
                         _chartIndex = 39
                         Ax = _vLabIndexes(CheckedListSecond.SelectedIndex + 1)
-                        AxisHelper.EditTextLineButton(ButtonFifth, _dendro.Legend.VLab(Ax).Title, "", FormType)
+                        AxisHelper.EditTextLineButton(ButtonFifth, _dendro.Legend.ValueLabels2(Ax).Title, "", FormType)
                     Case ButtonFourth.Name
                         _chartIndex = 40
                         Ax = _vLabIndexes(CheckedListSecond.SelectedIndex + 1)
-                        AxisHelper.EditTextLine(2, 3, "Group" + Ax.ToString + " Title   ", _dendro.Legend.VLab(Ax).Title, FormType)
+                        AxisHelper.EditTextLine(2, 3, "Group" + Ax.ToString + " Title   ", _dendro.Legend.ValueLabels2(Ax).Title, FormType)
                     Case ButtonSeventh.Name
                         _chartIndex = 41
                         Ax = _dendroOrderC(CheckedListFirst.SelectedIndex + 1)
-                        AxisHelper.EditTextLineButton(ButtonFifth, _dendro.Legend.SLab(Ax).Title, "", FormType)
+                        AxisHelper.EditTextLineButton(ButtonFifth, _dendro.Legend.SymbolLabels(Ax).Title, "", FormType)
                     Case ButtonSixth.Name
                         _chartIndex = 42
                         Ax = _dendroOrderC(CheckedListFirst.SelectedIndex + 1)
-                        AxisHelper.EditTextLine(2, 3, "Group" + Ax.ToString + " Title   ", _dendro.Legend.SLab(Ax).Title, FormType)
+                        AxisHelper.EditTextLine(2, 3, "Group" + Ax.ToString + " Title   ", _dendro.Legend.SymbolLabels(Ax).Title, FormType)
 
                     Case ButtonNc11.Name
                         _chartIndex = 201
@@ -300,25 +300,25 @@ Namespace ZENDEZO
                         Dim cnt As Integer = _dendro.Legend.NumVLab
                         Dim lgSymbol(cnt) As LegendStructures.LegendGroupType
                         For i = 0 To _dendro.Legend.NumVLab
-                            lgSymbol(i) = CType(_dendro.Legend.VLab(i).Clone, LegendStructures.LegendGroupType)
+                            lgSymbol(i) = CType(_dendro.Legend.ValueLabels2(i).Clone, LegendStructures.LegendGroupType)
                         Next
 
                         _dendro.Legend.NumVLab = _dendro.NumLines + _dendro.NumExtraLines
-                        ReDim _dendro.Legend.VLab(_dendro.Legend.NumVLab)
+                        ReDim _dendro.Legend.ValueLabels2(_dendro.Legend.NumVLab)
 
                         Dim added As Integer = 0
                         For i = 0 To _dendro.NumLines
                             If i < _dendro.NumLines Then
-                                _dendro.Legend.VLab(i) = CType(lgSymbol(i).Clone, LegendStructures.LegendGroupType)
+                                _dendro.Legend.ValueLabels2(i) = CType(lgSymbol(i).Clone, LegendStructures.LegendGroupType)
                             Else
                                 ' Only the new line's slot gets a freshly configured legend group.
-                                PlotRenderer3.ConfigureLegendGroup(3, _dendro.NumLines, _dendro.Legend.VLab(i))
+                                PlotRenderer3.ConfigureLegendGroup(3, _dendro.NumLines, _dendro.Legend.ValueLabels2(i))
                             End If
                             added += 1
                         Next
                         ' Extra-line entries shift up by one slot to make room for the new line.
                         For i = 1 To _dendro.NumExtraLines
-                            _dendro.Legend.VLab(i + _dendro.NumLines) = CType(lgSymbol(i + _dendro.NumLines - 1).Clone, LegendStructures.LegendGroupType)
+                            _dendro.Legend.ValueLabels2(i + _dendro.NumLines) = CType(lgSymbol(i + _dendro.NumLines - 1).Clone, LegendStructures.LegendGroupType)
                         Next
                         ' Row NumLines - 1 in the 0-based lists is the line just added.
                         PopulateLineList(_dendro.NumLines - 1)
@@ -330,7 +330,7 @@ Namespace ZENDEZO
                         ' one. The same index is removed from Line and VLab so they stay aligned.
                         If _dendro.NumLines > 1 And i >= 0 Then
                             PlotFormFactory.RemoveArrayItem(_dendro.NumLines, i, _dendro.Line)
-                            PlotFormFactory.RemoveArrayItem(_dendro.Legend.NumVLab, i, _dendro.Legend.VLab)
+                            PlotFormFactory.RemoveArrayItem(_dendro.Legend.NumVLab, i, _dendro.Legend.ValueLabels2)
 
                             PopulateLineList(_dendro.NumLines - 1)
                             PopulateVerticalLabelList(_dendro.NumLines - 1)
@@ -385,8 +385,8 @@ Namespace ZENDEZO
                         ' SLab is resized to match the symbol references, and only the new slot is
                         ' configured.
                         _dendro.Legend.NumSLab = _dendro.ExtraSymbols.NumRefs
-                        ReDim Preserve _dendro.Legend.SLab(_dendro.ExtraSymbols.NumRefs)
-                        PlotRenderer3.ConfigureLegendGroup(4, _dendro.ExtraSymbols.NumRefs, _dendro.Legend.SLab(_dendro.ExtraSymbols.NumRefs))
+                        ReDim Preserve _dendro.Legend.SymbolLabels(_dendro.ExtraSymbols.NumRefs)
+                        PlotRenderer3.ConfigureLegendGroup(4, _dendro.ExtraSymbols.NumRefs, _dendro.Legend.SymbolLabels(_dendro.ExtraSymbols.NumRefs))
                         PopulateRefList(Ax)
                         PopulateSymbolList(_dendro.ExtraSymbols.NumRefs)
 
@@ -404,7 +404,7 @@ Namespace ZENDEZO
                             PlotFormFactory.RemoveArrayItem(_dendro.ExtraSymbols.NumGroups, Ax, _dendro.ExtraSymbols.Group)
                             PlotFormFactory.RemoveArrayItem(_dendro.ExtraSymbols.NumRefs, Ax, _dendro.ExtraSymbols.Ref)
                             PlotFormFactory.RemoveArrayItem(i, Ax, _dendro.ExtraSymbols.Value)
-                            PlotFormFactory.RemoveArrayItem(_dendro.Legend.NumSLab, Ax, _dendro.Legend.SLab)
+                            PlotFormFactory.RemoveArrayItem(_dendro.Legend.NumSLab, Ax, _dendro.Legend.SymbolLabels)
                             PopulateRefList(j)
                             PopulateSymbolList(j)
                         End If

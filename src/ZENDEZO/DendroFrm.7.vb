@@ -180,11 +180,11 @@ Partial Public NotInheritable Class DendroFrm
 					' ItemCheck fires before the box changes state, so NewValue, not the list's
 					' current check state, gives the state being set.
 					If eventArgs.newValue = System.Windows.Forms.CheckState.Unchecked Then
-						_dendro.Legend.VLab(Val).Show = 0 ' False
+						_dendro.Legend.ValueLabels2(Val).Show = 0 ' False
 						' The panel's Enabled state follows only the item toggled last.
 						GetPanelThree().Enabled = False
 					Else
-						_dendro.Legend.VLab(Val).Show = 1 ' True
+						_dendro.Legend.ValueLabels2(Val).Show = 1 ' True
 						GetPanelThree().Enabled = True
 					End If
 					
@@ -195,10 +195,10 @@ Partial Public NotInheritable Class DendroFrm
 				Index = _dendroOrderC(eventArgs.index + 1)
 				If Index <= _dendro.Legend.NumSLab And Index > 0 Then
 					If eventArgs.newValue = System.Windows.Forms.CheckState.Unchecked Then
-						_dendro.Legend.SLab(Index).Show = 0 ' False
+						_dendro.Legend.SymbolLabels(Index).Show = 0 ' False
 						GetPanelEleven().Enabled = False
 					Else
-						_dendro.Legend.SLab(Index).Show = 1 ' True
+						_dendro.Legend.SymbolLabels(Index).Show = 1 ' True
 						GetPanelEleven().Enabled = True
 					End If
 					

@@ -57,18 +57,18 @@ Partial Public NotInheritable Class DendroFrm
             ' List position is not the label row. GroupOrder, _vLabIndexes and _dendroOrderC map
             ' the displayed order to the stored row.
             LayRow = _dendro.Legend.GroupOrder(CheckedListThird().SelectedIndex + 1)
-            _dendro.Legend.GLab(LayRow).TxT.Text = GetTextBox6().Text
+            _dendro.Legend.GroupLabels(LayRow).TxT.Text = GetTextBox6().Text
         ElseIf S = GetTextBoxOne().Name Then
-            _dendro.Legend.VLab(_vLabIndexes(CheckedListSecond().SelectedIndex + 1)).TxT.Text = GetTextBoxOne().Text
+            _dendro.Legend.ValueLabels2(_vLabIndexes(CheckedListSecond().SelectedIndex + 1)).TxT.Text = GetTextBoxOne().Text
         ElseIf S = GetTextBoxTwo().Name Then
-            _dendro.Legend.SLab(_dendroOrderC(CheckedListFirst().SelectedIndex + 1)).TxT.Text = GetTextBoxTwo().Text
+            _dendro.Legend.SymbolLabels(_dendroOrderC(CheckedListFirst().SelectedIndex + 1)).TxT.Text = GetTextBoxTwo().Text
         ElseIf S = TextBoxFirst().Name Then
             GrpCode = _dendro.Legend.GroupOrder(CheckedListThird().SelectedIndex + 1)
-            _dendro.Legend.GLab(GrpCode).Title.Text = TextBoxFirst().Text
+            _dendro.Legend.GroupLabels(GrpCode).Title.Text = TextBoxFirst().Text
         ElseIf S = TextBoxSecond().Name Then
-            _dendro.Legend.VLab(_vLabIndexes(CheckedListSecond().SelectedIndex + 1)).Title.Text = TextBoxSecond().Text
+            _dendro.Legend.ValueLabels2(_vLabIndexes(CheckedListSecond().SelectedIndex + 1)).Title.Text = TextBoxSecond().Text
         ElseIf S = TextBoxThird().Name Then
-            _dendro.Legend.SLab(_dendroOrderC(CheckedListFirst().SelectedIndex + 1)).Title.Text = TextBoxThird().Text
+            _dendro.Legend.SymbolLabels(_dendroOrderC(CheckedListFirst().SelectedIndex + 1)).Title.Text = TextBoxThird().Text
         Else
             I = _dendro.Legend.GroupOrder(CheckedListThird().SelectedIndex + 1)
 

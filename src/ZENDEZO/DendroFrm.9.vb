@@ -78,43 +78,43 @@ Partial Public NotInheritable Class DendroFrm
                     _dendro.Legend.ShiftH = GetScaleSpinBox().Value
 
                 Case GetSpinBoxControl10().Name
-                    _dendro.Legend.SLab(CInt(0)).SymbolSize = GetSpinBoxControl10().Value
+                    _dendro.Legend.SymbolLabels(CInt(0)).SymbolSize = GetSpinBoxControl10().Value
                 Case GetSpinBoxControl9().Name
                     ' The list position is mapped through _dendroOrderC before indexing SLab. For
                     ' example, selected row 2 uses SLab(_dendroOrderC(3)). Slot 0 is written only
                     ' by GetSpinBoxControl10.
-                    _dendro.Legend.SLab(_dendroOrderC(CheckedListFirst().SelectedIndex + 1)).SymbolSize = GetSpinBoxControl9().Value
+                    _dendro.Legend.SymbolLabels(_dendroOrderC(CheckedListFirst().SelectedIndex + 1)).SymbolSize = GetSpinBoxControl9().Value
                 Case GetSpinBox4().Name
-                    _dendro.Legend.GLab(CInt(0)).SymbolSize = GetSpinBox4().Value
+                    _dendro.Legend.GroupLabels(CInt(0)).SymbolSize = GetSpinBox4().Value
                 Case GetSpinBoxB().Name
                     ' Group rows go through Legend.GroupOrder. GLab(0) is set separately by
                     ' GetSpinBox4.
                     SN = _dendro.Legend.GroupOrder(CheckedListThird().SelectedIndex + 1)
-                    _dendro.Legend.GLab(SN).SymbolSize = GetSpinBoxB().Value
+                    _dendro.Legend.GroupLabels(SN).SymbolSize = GetSpinBoxB().Value
                 Case SpinBoxFirst().Name
                     GN = _dendro.Legend.GroupOrder(CheckedListThird().SelectedIndex + 1)
-                    _dendro.Legend.GLab(GN).VerticalSpace = SpinBoxFirst().Value
+                    _dendro.Legend.GroupLabels(GN).VerticalSpace = SpinBoxFirst().Value
 
                 Case SpinBoxSecond().Name
                     ' VLab rows are mapped through _vLabIndexes. VLab(0) width and length have
                     ' their own boxes, GetSpinBoxThree and GetSpinBoxFour.
-                    _dendro.Legend.VLab(_vLabIndexes(CheckedListSecond().SelectedIndex + 1)).VerticalSpace = SpinBoxSecond().Value
+                    _dendro.Legend.ValueLabels2(_vLabIndexes(CheckedListSecond().SelectedIndex + 1)).VerticalSpace = SpinBoxSecond().Value
 
                 Case SpinBoxThird().Name
 
-                    _dendro.Legend.SLab(_dendroOrderC(CheckedListFirst().SelectedIndex + 1)).VerticalSpace = SpinBoxThird().Value
+                    _dendro.Legend.SymbolLabels(_dendroOrderC(CheckedListFirst().SelectedIndex + 1)).VerticalSpace = SpinBoxThird().Value
 
                 Case GetSpinBoxThree().Name
-                    _dendro.Legend.VLab(CInt(0)).Width = GetSpinBoxThree().Value
+                    _dendro.Legend.ValueLabels2(CInt(0)).Width = GetSpinBoxThree().Value
 
                 Case GetSpinBoxTwo().Name
-                    _dendro.Legend.VLab(_vLabIndexes(CheckedListSecond().SelectedIndex + 1)).Width = GetSpinBoxTwo().Value
+                    _dendro.Legend.ValueLabels2(_vLabIndexes(CheckedListSecond().SelectedIndex + 1)).Width = GetSpinBoxTwo().Value
 
                 Case GetSpinBoxFour().Name
-                    _dendro.Legend.VLab(CInt(0)).Length = GetSpinBoxFour().Value
+                    _dendro.Legend.ValueLabels2(CInt(0)).Length = GetSpinBoxFour().Value
 
                 Case GetSpinBoxOne().Name
-                    _dendro.Legend.VLab(_vLabIndexes(CheckedListSecond().SelectedIndex + 1)).Length = GetSpinBoxOne().Value
+                    _dendro.Legend.ValueLabels2(_vLabIndexes(CheckedListSecond().SelectedIndex + 1)).Length = GetSpinBoxOne().Value
 
                 Case GetNcSpinBox01().Name
                     ' The box numbers do not follow the slot order: 04 sets 0, 03 sets 1, 01 sets

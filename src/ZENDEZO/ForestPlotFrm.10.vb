@@ -146,96 +146,96 @@ Partial Public NotInheritable Class ForestPlotFrm
                 ' lands on the entry currently shown in the combo, not on the entry at that raw
                 ' position.
                 gNewCol = PlotStructure.Legend.GroupOrder(cboLegendGLabSel.SelectedIndex + 1)
-                PlotRenderer3.SetFlagFromCheckBox(chkGLabNewCol, PlotStructure.Legend.GLab(gNewCol).NewColumn)
+                PlotRenderer3.SetFlagFromCheckBox(chkGLabNewCol, PlotStructure.Legend.GroupLabels(gNewCol).NewColumn)
             ' TLab entries are located through _legendIndexMap, using the same +1 offset as the
             ' group entries.
             Case chkTLabNewCol.Name
                 tNewCol = _legendIndexMap(cboLegendTLabSel.SelectedIndex + 1)
-                PlotRenderer3.SetFlagFromCheckBox(chkTLabNewCol, PlotStructure.Legend.TLab(tNewCol).NewColumn)
+                PlotRenderer3.SetFlagFromCheckBox(chkTLabNewCol, PlotStructure.Legend.TextLabels(tNewCol).NewColumn)
             ' VLab entries are located through _vLabOrder, using the same +1 offset.
             Case chkVLabNewCol.Name
                 vNewCol = _vLabOrder(cboLegendVLabSel.SelectedIndex + 1)
-                PlotRenderer3.SetFlagFromCheckBox(chkVLabNewCol, PlotStructure.Legend.VLab(vNewCol).NewColumn)
+                PlotRenderer3.SetFlagFromCheckBox(chkVLabNewCol, PlotStructure.Legend.ValueLabels2(vNewCol).NewColumn)
             ' SLab entries are located through _sLabOrder, using the same +1 offset.
             Case chkSLabNewCol.Name
                 sNewCol = _sLabOrder(cboLegendSLabSel.SelectedIndex + 1)
-                PlotRenderer3.SetFlagFromCheckBox(chkSLabNewCol, PlotStructure.Legend.SLab(sNewCol).NewColumn)
+                PlotRenderer3.SetFlagFromCheckBox(chkSLabNewCol, PlotStructure.Legend.SymbolLabels(sNewCol).NewColumn)
             ' The vertical-space, title, font, label, layout, size, width and length cases below
             ' all resolve their entry the same way before writing to it. Changing the combo
             ' selection changes which entry the next tick affects.
             Case chkGLabVertSpaceAdd.Name
                 gVert = PlotStructure.Legend.GroupOrder(cboLegendGLabSel.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkGLabVertSpaceAdd, pnlGLabVertSpaceAdd, PlotStructure.Legend.GLab(gVert).ShowVertSpace)
+                PlotRenderer3.ToggleControlAndFlag(chkGLabVertSpaceAdd, pnlGLabVertSpaceAdd, PlotStructure.Legend.GroupLabels(gVert).ShowVertSpace)
             Case chkTLabVertSpaceAdd.Name
                 tVert = _legendIndexMap(cboLegendTLabSel.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkTLabVertSpaceAdd, pnlTLabVertSpaceAdd, PlotStructure.Legend.TLab(tVert).ShowVertSpace)
+                PlotRenderer3.ToggleControlAndFlag(chkTLabVertSpaceAdd, pnlTLabVertSpaceAdd, PlotStructure.Legend.TextLabels(tVert).ShowVertSpace)
             Case chkVLabVertSpaceAdd.Name
                 vVert = _vLabOrder(cboLegendVLabSel.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkVLabVertSpaceAdd, pnlVLabVertSpaceAdd, PlotStructure.Legend.VLab(vVert).ShowVertSpace)
+                PlotRenderer3.ToggleControlAndFlag(chkVLabVertSpaceAdd, pnlVLabVertSpaceAdd, PlotStructure.Legend.ValueLabels2(vVert).ShowVertSpace)
             Case chkSLabVertSpaceAdd.Name
                 sVert = _sLabOrder(cboLegendSLabSel.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkSLabVertSpaceAdd, pnlSLabVertSpaceAdd, PlotStructure.Legend.SLab(sVert).ShowVertSpace)
+                PlotRenderer3.ToggleControlAndFlag(chkSLabVertSpaceAdd, pnlSLabVertSpaceAdd, PlotStructure.Legend.SymbolLabels(sVert).ShowVertSpace)
             Case chkGLabTitleShow.Name
                 gTitle = PlotStructure.Legend.GroupOrder(cboLegendGLabSel.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkGLabTitleShow, pnlGLabTitleShow, PlotStructure.Legend.GLab(gTitle).CustomTitle)
+                PlotRenderer3.ToggleControlAndFlag(chkGLabTitleShow, pnlGLabTitleShow, PlotStructure.Legend.GroupLabels(gTitle).CustomTitle)
             Case chkTLabTitleShow.Name
                 tTitle = _legendIndexMap(cboLegendTLabSel.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkTLabTitleShow, pnlTLabTitleShow, PlotStructure.Legend.TLab(tTitle).CustomTitle)
+                PlotRenderer3.ToggleControlAndFlag(chkTLabTitleShow, pnlTLabTitleShow, PlotStructure.Legend.TextLabels(tTitle).CustomTitle)
             Case chkVLabTitleShow.Name
                 vTitle = _vLabOrder(cboLegendVLabSel.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkVLabTitleShow, pnlVLabTitleShow, PlotStructure.Legend.VLab(vTitle).CustomTitle)
+                PlotRenderer3.ToggleControlAndFlag(chkVLabTitleShow, pnlVLabTitleShow, PlotStructure.Legend.ValueLabels2(vTitle).CustomTitle)
             Case chkSLabTitleShow.Name
                 sTitle = _sLabOrder(cboLegendSLabSel.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkSLabTitleShow, pnlSLabTitleShow, PlotStructure.Legend.SLab(sTitle).CustomTitle)
+                PlotRenderer3.ToggleControlAndFlag(chkSLabTitleShow, pnlSLabTitleShow, PlotStructure.Legend.SymbolLabels(sTitle).CustomTitle)
             Case chkGroupShow.Name
                 ' One box drives two panels here, pnlGroupShow and pnlLegendLabCommon, together
                 ' with Legend.ShowGroups.
                 PlotRenderer3.SetDualControlsEnabled(chkGroupShow, pnlGroupShow, pnlLegendLabCommon, PlotStructure.Legend.ShowGroups)
             Case chkGLabFontShow.Name
                 gFont = PlotStructure.Legend.GroupOrder(cboLegendGLabSel.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkGLabFontShow, pnlGLabFontShow, PlotStructure.Legend.GLab(gFont).CustomFont)
+                PlotRenderer3.ToggleControlAndFlag(chkGLabFontShow, pnlGLabFontShow, PlotStructure.Legend.GroupLabels(gFont).CustomFont)
             Case chkGLabLabelShow.Name
                 gLabel = PlotStructure.Legend.GroupOrder(cboLegendGLabSel.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkGLabLabelShow, pnlGLabLabelShow, PlotStructure.Legend.GLab(gLabel).CustomLabel)
+                PlotRenderer3.ToggleControlAndFlag(chkGLabLabelShow, pnlGLabLabelShow, PlotStructure.Legend.GroupLabels(gLabel).CustomLabel)
             Case chkGlabLayoutShow.Name
                 gLayout = PlotStructure.Legend.GroupOrder(cboLegendGLabSel.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkGlabLayoutShow, pnlGlabLayoutShow, PlotStructure.Legend.GLab(gLayout).CustomLayout)
+                PlotRenderer3.ToggleControlAndFlag(chkGlabLayoutShow, pnlGlabLayoutShow, PlotStructure.Legend.GroupLabels(gLayout).CustomLayout)
             Case chkGLabSizeShow.Name
                 gSize = PlotStructure.Legend.GroupOrder(cboLegendGLabSel.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkGLabSizeShow, pnlGLabSizeShow, PlotStructure.Legend.GLab(gSize).CustomSize)
+                PlotRenderer3.ToggleControlAndFlag(chkGLabSizeShow, pnlGLabSizeShow, PlotStructure.Legend.GroupLabels(gSize).CustomSize)
             Case chkTLabFontShow.Name
                 tFont = _legendIndexMap(cboLegendTLabSel.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkTLabFontShow, pnlTLabFontShow, PlotStructure.Legend.TLab(tFont).CustomFont)
+                PlotRenderer3.ToggleControlAndFlag(chkTLabFontShow, pnlTLabFontShow, PlotStructure.Legend.TextLabels(tFont).CustomFont)
             Case chkTlabLayoutShow.Name
                 tLayout = _legendIndexMap(cboLegendTLabSel.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkTlabLayoutShow, pnlTLabLayoutShow, PlotStructure.Legend.TLab(tLayout).CustomLayout)
+                PlotRenderer3.ToggleControlAndFlag(chkTlabLayoutShow, pnlTLabLayoutShow, PlotStructure.Legend.TextLabels(tLayout).CustomLayout)
             Case chkTLabWidthShow.Name
                 tWidth = _legendIndexMap(cboLegendTLabSel.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkTLabWidthShow, pnlTLabWidthShow, PlotStructure.Legend.TLab(tWidth).CustomWidth)
+                PlotRenderer3.ToggleControlAndFlag(chkTLabWidthShow, pnlTLabWidthShow, PlotStructure.Legend.TextLabels(tWidth).CustomWidth)
             Case chkTLabLineLengthShow.Name
                 tLength = _legendIndexMap(cboLegendTLabSel.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkTLabLineLengthShow, pnlTLabLineLengthShow, PlotStructure.Legend.TLab(tLength).CustomLength)
+                PlotRenderer3.ToggleControlAndFlag(chkTLabLineLengthShow, pnlTLabLineLengthShow, PlotStructure.Legend.TextLabels(tLength).CustomLength)
             Case chkVLabFontShow.Name
                 vFont = _vLabOrder(cboLegendVLabSel.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkVLabFontShow, pnlVLabFontShow, PlotStructure.Legend.VLab(vFont).CustomFont)
+                PlotRenderer3.ToggleControlAndFlag(chkVLabFontShow, pnlVLabFontShow, PlotStructure.Legend.ValueLabels2(vFont).CustomFont)
             Case chkVlabLayoutShow.Name
                 vLayout = _vLabOrder(cboLegendVLabSel.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkVLabLayoutShow, pnlVLabLayoutShow, PlotStructure.Legend.VLab(vLayout).CustomLayout)
+                PlotRenderer3.ToggleControlAndFlag(chkVLabLayoutShow, pnlVLabLayoutShow, PlotStructure.Legend.ValueLabels2(vLayout).CustomLayout)
             Case chkVLabLineWidthShow.Name
                 vWidth = _vLabOrder(cboLegendVLabSel.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkVLabLineWidthShow, pnlVLabLineWidthShow, PlotStructure.Legend.VLab(vWidth).CustomWidth)
+                PlotRenderer3.ToggleControlAndFlag(chkVLabLineWidthShow, pnlVLabLineWidthShow, PlotStructure.Legend.ValueLabels2(vWidth).CustomWidth)
             Case chkVLabLineLengthShow.Name
                 vLength = _vLabOrder(cboLegendVLabSel.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkVLabLineLengthShow, pnlVLabLineLengthShow, PlotStructure.Legend.VLab(vLength).CustomLength)
+                PlotRenderer3.ToggleControlAndFlag(chkVLabLineLengthShow, pnlVLabLineLengthShow, PlotStructure.Legend.ValueLabels2(vLength).CustomLength)
             Case chkSLabFontShow.Name
                 sFont = _sLabOrder(cboLegendSLabSel.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkSLabFontShow, pnlSLabFontShow, PlotStructure.Legend.SLab(sFont).CustomFont)
+                PlotRenderer3.ToggleControlAndFlag(chkSLabFontShow, pnlSLabFontShow, PlotStructure.Legend.SymbolLabels(sFont).CustomFont)
             Case chkSLabLayoutShow.Name
                 sLayout = _sLabOrder(cboLegendSLabSel.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkSLabLayoutShow, pnlSLabLayoutShow, PlotStructure.Legend.SLab(sLayout).CustomLayout)
+                PlotRenderer3.ToggleControlAndFlag(chkSLabLayoutShow, pnlSLabLayoutShow, PlotStructure.Legend.SymbolLabels(sLayout).CustomLayout)
             Case chkSLabSizeShow.Name
                 sSize = _sLabOrder(cboLegendSLabSel.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(chkSLabSizeShow, pnlSLabSizeShow, PlotStructure.Legend.SLab(sSize).CustomSize)
+                PlotRenderer3.ToggleControlAndFlag(chkSLabSizeShow, pnlSLabSizeShow, PlotStructure.Legend.SymbolLabels(sSize).CustomSize)
             ' In the Labs arrays, index 2 holds the two titles, index 3 the X label/title, index 0
             ' the Y label/title and index 1 the Z label/title. Title1 pairs with the Label boxes
             ' and Title2 with the Title boxes.

@@ -269,12 +269,12 @@ Partial Class ForestPlotFrm
                     button = GetButton043()
                     ' Entry 0 of GLab is the entry shared by all groups. It is edited directly,
                     ' without a list selection.
-                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.GLab(0).TxT, StringTable.ReadString(49581), FormKind)
+                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), FormKind)
                     SetButton043(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton063().Name)
                     _activeItemCode = 19
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), PlotStructure.Legend.GLab(0).TxT, FormKind)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), PlotStructure.Legend.GroupLabels(0).TxT, FormKind)
 
                 Case (ButtonName = GetButton052().Name)
                     _activeItemCode = 20
@@ -282,13 +282,13 @@ Partial Class ForestPlotFrm
                     ' looked up to get the group number. The caption shows that group number, not
                     ' the row.
                     x = PlotStructure.Legend.GroupOrder(GetCheckedListBox18().SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) + x.ToString + StringTable.ReadString(49740), PlotStructure.Legend.GLab(x).TxT, FormKind)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) + x.ToString + StringTable.ReadString(49740), PlotStructure.Legend.GroupLabels(x).TxT, FormKind)
 
                 Case (ButtonName = GetForestButton().Name)
                     _activeItemCode = 21
                     x = PlotStructure.Legend.GroupOrder(GetCheckedListBox18().SelectedIndex + 1)
                     button = GetForestButton()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.GLab(x).TxT, StringTable.ReadString(49713) + x.ToString + StringTable.ReadString(49767), FormKind)
+                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.GroupLabels(x).TxT, StringTable.ReadString(49713) + x.ToString + StringTable.ReadString(49767), FormKind)
                     SetForestButton(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetLayoutFontButton().Name)
@@ -296,7 +296,7 @@ Partial Class ForestPlotFrm
                     button = GetLayoutFontButton()
                     ' TLab(0) is the entry shared by all legend labels. _pendingText is only part
                     ' of the caption.
-                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.TLab(0).TxT, StringTable.ReadString(49824) + _pendingText + StringTable.ReadString(49767), FormKind)
+                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.TextLabels(0).TxT, StringTable.ReadString(49824) + _pendingText + StringTable.ReadString(49767), FormKind)
                     SetLayoutFontButton(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetLabelFontButton().Name)
@@ -305,22 +305,22 @@ Partial Class ForestPlotFrm
                     ' _legendNames is indexed with the same mapped value.
                     x = _legendIndexMap(GetCheckedListBox1().SelectedIndex + 1)
                     button = GetLabelFontButton()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.TLab(x).TxT, StringTable.ReadString(49824) + _pendingText + StringTable.ReadString(49839) + _legendNames(x) + StringTable.ReadString(49844), FormKind)
+                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.TextLabels(x).TxT, StringTable.ReadString(49824) + _pendingText + StringTable.ReadString(49839) + _legendNames(x) + StringTable.ReadString(49844), FormKind)
                     SetLabelFontButton(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetLayoutShiftButton().Name)
                     _activeItemCode = 24
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49824) + _pendingText + StringTable.ReadString(49740), PlotStructure.Legend.TLab(0).TxT, FormKind)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49824) + _pendingText + StringTable.ReadString(49740), PlotStructure.Legend.TextLabels(0).TxT, FormKind)
 
                 Case (ButtonName = GetLabelShiftButton().Name)
                     _activeItemCode = 25
                     y = _legendIndexMap(GetCheckedListBox1().SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49824) + _pendingText + StringTable.ReadString(49839) + _legendNames(y) + StringTable.ReadString(49903), PlotStructure.Legend.TLab(y).TxT, FormKind)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49824) + _pendingText + StringTable.ReadString(49839) + _legendNames(y) + StringTable.ReadString(49903), PlotStructure.Legend.TextLabels(y).TxT, FormKind)
 
                 Case (ButtonName = GetButton012().Name)
                     _activeItemCode = 26
                     button = GetButton012()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.VLab(0).TxT, StringTable.ReadString(49932), FormKind)
+                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), FormKind)
                     SetButton012(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton053().Name)
@@ -329,87 +329,87 @@ Partial Class ForestPlotFrm
                     ' way GroupOrder does for GLab.
                     x = _vLabOrder(GetCheckedListBox17().SelectedIndex + 1)
                     button = GetButton053()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.VLab(x).TxT, StringTable.ReadString(50023) + x.ToString + StringTable.ReadString(49767), FormKind)
+                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.ValueLabels2(x).TxT, StringTable.ReadString(50023) + x.ToString + StringTable.ReadString(49767), FormKind)
                     SetButton052(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton07().Name)
                     _activeItemCode = 28
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), PlotStructure.Legend.VLab(0).TxT, FormKind)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), PlotStructure.Legend.ValueLabels2(0).TxT, FormKind)
 
                 Case (ButtonName = GetButton04().Name)
                     _activeItemCode = 29
                     y = _vLabOrder(GetCheckedListBox17().SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) + y.ToString + StringTable.ReadString(49740), PlotStructure.Legend.VLab(y).TxT, FormKind)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) + y.ToString + StringTable.ReadString(49740), PlotStructure.Legend.ValueLabels2(y).TxT, FormKind)
 
                 Case (ButtonName = GetButton033().Name)
                     _activeItemCode = 30
                     button = GetButton033()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.SLab(0).TxT, StringTable.ReadString(50121), FormKind)
+                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), FormKind)
                     SetButton033(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton072().Name)
                     _activeItemCode = 31
                     x = _sLabOrder(GetCheckedListBox16().SelectedIndex + 1)
                     button = GetButton072()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.SLab(x).TxT, StringTable.ReadString(50216) + x.ToString + StringTable.ReadString(49767), FormKind)
+                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.SymbolLabels(x).TxT, StringTable.ReadString(50216) + x.ToString + StringTable.ReadString(49767), FormKind)
                     SetButton07(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton022().Name)
                     _activeItemCode = 32
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), PlotStructure.Legend.SLab(0).TxT, FormKind)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), PlotStructure.Legend.SymbolLabels(0).TxT, FormKind)
 
                 Case (ButtonName = GetButton062().Name)
                     _activeItemCode = 33
                     y = _sLabOrder(GetCheckedListBox16().SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) + y.ToString + StringTable.ReadString(49740), PlotStructure.Legend.SLab(y).TxT, FormKind)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) + y.ToString + StringTable.ReadString(49740), PlotStructure.Legend.SymbolLabels(y).TxT, FormKind)
 
                 Case (ButtonName = GetButton28().Name)
                     _activeItemCode = 35
                     x = PlotStructure.Legend.GroupOrder(GetCheckedListBox18().SelectedIndex + 1)
                     button = GetButton28()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.GLab(x).Title, StringTable.ReadString(50322), FormKind)
+                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.GroupLabels(x).Title, StringTable.ReadString(50322), FormKind)
                     SetButton28(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton27().Name)
                     _activeItemCode = 36
                     x = PlotStructure.Legend.GroupOrder(GetCheckedListBox18().SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) + x.ToString + StringTable.ReadString(50403), PlotStructure.Legend.GLab(x).Title, FormKind)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) + x.ToString + StringTable.ReadString(50403), PlotStructure.Legend.GroupLabels(x).Title, FormKind)
 
                 Case (ButtonName = GetButton22().Name)
                     _activeItemCode = 37
                     y = _legendIndexMap(GetCheckedListBox1().SelectedIndex + 1)
                     button = GetButton22()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.TLab(y).Title, StringTable.ReadString(50430), FormKind)
+                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.TextLabels(y).Title, StringTable.ReadString(50430), FormKind)
                     SetButton2(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton1().Name)
                     _activeItemCode = 38
                     y = _legendIndexMap(GetCheckedListBox1().SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49824) + _pendingText + StringTable.ReadString(50523) + y.ToString + StringTable.ReadString(50403), PlotStructure.Legend.TLab(y).Title, FormKind)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49824) + _pendingText + StringTable.ReadString(50523) + y.ToString + StringTable.ReadString(50403), PlotStructure.Legend.TextLabels(y).Title, FormKind)
 
                 Case (ButtonName = GetButton31().Name)
                     _activeItemCode = 39
                     y = _vLabOrder(GetCheckedListBox17().SelectedIndex + 1)
                     button = GetButton31()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.VLab(y).Title, StringTable.ReadString(50526), FormKind)
+                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.ValueLabels2(y).Title, StringTable.ReadString(50526), FormKind)
                     SetButton31(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton30().Name)
                     _activeItemCode = 40
                     y = _vLabOrder(GetCheckedListBox17().SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) + y.ToString + StringTable.ReadString(50403), PlotStructure.Legend.VLab(y).Title, FormKind)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) + y.ToString + StringTable.ReadString(50403), PlotStructure.Legend.ValueLabels2(y).Title, FormKind)
 
                 Case (ButtonName = GetButton36().Name)
                     _activeItemCode = 41
                     y = _sLabOrder(GetCheckedListBox16().SelectedIndex + 1)
                     button = GetButton31()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.SLab(y).Title, StringTable.ReadString(50526), FormKind)
+                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.SymbolLabels(y).Title, StringTable.ReadString(50526), FormKind)
                     SetButton31(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton35().Name)
                     _activeItemCode = 42
                     y = _sLabOrder(GetCheckedListBox16().SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) + y.ToString + StringTable.ReadString(50403), PlotStructure.Legend.SLab(y).Title, FormKind)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) + y.ToString + StringTable.ReadString(50403), PlotStructure.Legend.SymbolLabels(y).Title, FormKind)
 
                 Case (ButtonName = GetButton11().Name)
                     _activeItemCode = 201
@@ -534,28 +534,28 @@ Partial Class ForestPlotFrm
                     z = PlotStructure.Legend.NumVLab
                     Dim VLab(z) As LegendStructures.LegendGroupType
                     For i = 0 To PlotStructure.Legend.NumVLab
-                        VLab(i) = CType(PlotStructure.Legend.VLab(i).Clone, LegendStructures.LegendGroupType)
+                        VLab(i) = CType(PlotStructure.Legend.ValueLabels2(i).Clone, LegendStructures.LegendGroupType)
                     Next i
                     ' Example: 2 lines and 1 extra line give an old VLab of 0..3. After the add,
                     ' NumLines is 3 and NumVLab is 4. Entries 0..2 are copied, 3 is built fresh,
                     ' and the old 3 moves to 4.
                     PlotStructure.Legend.NumVLab = PlotStructure.NumLines + PlotStructure.NumExtraLines
 
-                    ReDim PlotStructure.Legend.VLab(PlotStructure.Legend.NumVLab)
+                    ReDim PlotStructure.Legend.ValueLabels2(PlotStructure.Legend.NumVLab)
                     For i = 0 To PlotStructure.NumLines
                         If i < PlotStructure.NumLines Then
-                            PlotStructure.Legend.VLab(i) = CType(VLab(i).Clone, LegendStructures.LegendGroupType)
+                            PlotStructure.Legend.ValueLabels2(i) = CType(VLab(i).Clone, LegendStructures.LegendGroupType)
                         Else
                             ' Only the new line's entry (i = NumLines) is built here. The renderer
                             ' sets it up as kind 3, with the line number in the caption.
-                            PlotRenderer3.ConfigureLegendGroup(3, PlotStructure.NumLines, PlotStructure.Legend.VLab(i))
+                            PlotRenderer3.ConfigureLegendGroup(3, PlotStructure.NumLines, PlotStructure.Legend.ValueLabels2(i))
                         End If
                     Next i
                     ' This reads the extra-line labels from old indexes NumLines .. NumLines +
                     ' NumExtraLines - 1, using the new NumLines. So the old VLab must end at old
                     ' NumLines + NumExtraLines, or this goes past its end.
                     For p = 1 To PlotStructure.NumExtraLines
-                        PlotStructure.Legend.VLab(p + PlotStructure.NumLines) = CType(VLab(p + PlotStructure.NumLines - 1).Clone, LegendStructures.LegendGroupType)
+                        PlotStructure.Legend.ValueLabels2(p + PlotStructure.NumLines) = CType(VLab(p + PlotStructure.NumLines - 1).Clone, LegendStructures.LegendGroupType)
                     Next p
                     ' The list rows are 0-based while lines start at 1, so NumLines - 1 is the row
                     ' of the line just added.
@@ -570,7 +570,7 @@ Partial Class ForestPlotFrm
                         PlotFormFactory.RemoveArrayItem(PlotStructure.NumLines, r, PlotStructure.Line)
                         ' The legend label is removed at the same index as the line, so line i and
                         ' VLab(i) stay paired.
-                        PlotFormFactory.RemoveArrayItem(PlotStructure.Legend.NumVLab, r, PlotStructure.Legend.VLab)
+                        PlotFormFactory.RemoveArrayItem(PlotStructure.Legend.NumVLab, r, PlotStructure.Legend.ValueLabels2)
                         FillLineList(PlotStructure.NumLines - 1)
                         FillLegendLabelList(PlotStructure.NumLines - 1)
                     End If
@@ -624,9 +624,9 @@ Partial Class ForestPlotFrm
                     ' The symbol legend has one entry per ref, so NumSLab follows NumRefs, and the
                     ' new SLab slot is built as kind 4.
                     PlotStructure.Legend.NumSLab = PlotStructure.ExtraSymbols.NumRefs
-                    ReDim Preserve PlotStructure.Legend.SLab(PlotStructure.ExtraSymbols.NumRefs)
+                    ReDim Preserve PlotStructure.Legend.SymbolLabels(PlotStructure.ExtraSymbols.NumRefs)
 
-                    PlotRenderer3.ConfigureLegendGroup(4, PlotStructure.ExtraSymbols.NumRefs, PlotStructure.Legend.SLab(PlotStructure.ExtraSymbols.NumRefs))
+                    PlotRenderer3.ConfigureLegendGroup(4, PlotStructure.ExtraSymbols.NumRefs, PlotStructure.Legend.SymbolLabels(PlotStructure.ExtraSymbols.NumRefs))
                     FillExtraGroupList(r)
                     FillExtraRefList(PlotStructure.ExtraSymbols.NumRefs)
 
@@ -647,7 +647,7 @@ Partial Class ForestPlotFrm
                         ' Value is passed the local copy x rather than NumGroups, because the call
                         ' above has already been given NumGroups.
                         PlotFormFactory.RemoveArrayItem(x, r, PlotStructure.ExtraSymbols.Value)
-                        PlotFormFactory.RemoveArrayItem(PlotStructure.Legend.NumSLab, r, PlotStructure.Legend.SLab)
+                        PlotFormFactory.RemoveArrayItem(PlotStructure.Legend.NumSLab, r, PlotStructure.Legend.SymbolLabels)
                         FillExtraGroupList(m)
                         FillExtraRefList(m)
                     End If

@@ -20,7 +20,7 @@ Partial Public NotInheritable Class ForestPlotFrm
             Case GetTrendLineLabelCombo().Name
                 ' The list index is shifted by one before the map lookup. Row 2 reads
                 ' _legendIndexMap(3), and no selection (-1) reads entry 0.
-                PlotStructure.Legend.TLab(_legendIndexMap(GetCheckedListBox1().SelectedIndex + 1)).TxT.Text = GetTrendLineLabelCombo().Text
+                PlotStructure.Legend.TextLabels(_legendIndexMap(GetCheckedListBox1().SelectedIndex + 1)).TxT.Text = GetTrendLineLabelCombo().Text
             Case GetComboBox8().Name
                 PlotStructure.Axis(0).Label.Text = GetComboBox8().Text
             Case GetComboBoxControl02().Name

@@ -27,7 +27,7 @@ Partial Public NotInheritable Class ForestPlotFrm
                 ' _vLabOrder(1). An index outside 1..NumVLab is skipped with no redraw.
                 I = _vLabOrder(e.Index + 1)
                 If I <= PlotStructure.Legend.NumVLab And I > 0 Then
-                    With PlotStructure.Legend.VLab(I) ' with the structure
+                    With PlotStructure.Legend.ValueLabels2(I) ' with the structure
                         If e.NewValue = CheckState.Unchecked Then ' if the new value is unchecked
                             .Show = 0 ' set show to no
                             GetPanel03().Enabled = False ' disable the location
@@ -41,7 +41,7 @@ Partial Public NotInheritable Class ForestPlotFrm
             Case GetCheckedListBox16().Name ' Case of an S label
                 J = _sLabOrder(e.Index + 1)
                 If J <= PlotStructure.Legend.NumSLab And J > 0 Then
-                    With PlotStructure.Legend.SLab(J) ' with the structure
+                    With PlotStructure.Legend.SymbolLabels(J) ' with the structure
                         If e.NewValue = CheckState.Unchecked Then ' if the new value is unchecked
                             .Show = 0 ' set show to no
                             GetPanel114().Enabled = False ' disable the location
@@ -156,25 +156,25 @@ Partial Public NotInheritable Class ForestPlotFrm
                     Case GetTextBox06().Name
                         ' GroupOrder maps the one-based list position to the group number in GLab.
                         Group = PlotStructure.Legend.GroupOrder(GetCheckedListBox18().SelectedIndex + 1)
-                        PlotStructure.Legend.GLab(Group).TxT.Text = GetTextBox06().Text
+                        PlotStructure.Legend.GroupLabels(Group).TxT.Text = GetTextBox06().Text
                     Case GetTextBox1().Name
                         ' _legendIndexMap maps the one-based list position to the TLab index.
-                        With PlotStructure.Legend.TLab(_legendIndexMap(GetCheckedListBox1().SelectedIndex + 1))
+                        With PlotStructure.Legend.TextLabels(_legendIndexMap(GetCheckedListBox1().SelectedIndex + 1))
                             .CombiningText = GetTextBox1().Text
                         End With
                     Case GetTextBox012().Name
-                        PlotStructure.Legend.VLab(_vLabOrder(GetCheckedListBox17().SelectedIndex + 1)).TxT.Text = GetTextBox012().Text
+                        PlotStructure.Legend.ValueLabels2(_vLabOrder(GetCheckedListBox17().SelectedIndex + 1)).TxT.Text = GetTextBox012().Text
                     Case GetTextBox02().Name
-                        PlotStructure.Legend.SLab(_sLabOrder(GetCheckedListBox16().SelectedIndex + 1)).TxT.Text = GetTextBox02().Text
+                        PlotStructure.Legend.SymbolLabels(_sLabOrder(GetCheckedListBox16().SelectedIndex + 1)).TxT.Text = GetTextBox02().Text
                     Case GetTextBox25().Name
                         Group = PlotStructure.Legend.GroupOrder(GetCheckedListBox18().SelectedIndex + 1)
-                        PlotStructure.Legend.GLab(Group).Title.Text = GetTextBox25().Text
+                        PlotStructure.Legend.GroupLabels(Group).Title.Text = GetTextBox25().Text
                     Case GetTextBox2().Name
-                        PlotStructure.Legend.TLab(_legendIndexMap(GetCheckedListBox1().SelectedIndex + 1)).Title.Text = GetTextBox2().Text
+                        PlotStructure.Legend.TextLabels(_legendIndexMap(GetCheckedListBox1().SelectedIndex + 1)).Title.Text = GetTextBox2().Text
                     Case GetTextBox32().Name
-                        PlotStructure.Legend.VLab(_vLabOrder(GetCheckedListBox17().SelectedIndex + 1)).Title.Text = GetTextBox32().Text
+                        PlotStructure.Legend.ValueLabels2(_vLabOrder(GetCheckedListBox17().SelectedIndex + 1)).Title.Text = GetTextBox32().Text
                     Case GetTextBox37().Name
-                        PlotStructure.Legend.SLab(_sLabOrder(GetCheckedListBox16().SelectedIndex + 1)).Title.Text = GetTextBox37().Text
+                        PlotStructure.Legend.SymbolLabels(_sLabOrder(GetCheckedListBox16().SelectedIndex + 1)).Title.Text = GetTextBox37().Text
                     ' Any other box writes no field and only refills the group list for the
                     ' selected group. The redraw below still runs.
                     Case Else

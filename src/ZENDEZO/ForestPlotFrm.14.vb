@@ -60,75 +60,75 @@ Namespace ZENDEZO
           PlotStructure.Legend.ShiftH = CInt(GetSpinBoxB().Value)
         ElseIf ctlName = GetSpinBox42().Name Then
           ' Entry 0 is set by its own spin box, apart from the entries chosen through the list.
-          With PlotStructure.Legend.SLab(0)
+          With PlotStructure.Legend.SymbolLabels(0)
             .SymbolSize = CInt(GetSpinBox42().Value)
           End With
         ElseIf ctlName = GetSpinBox33().Name Then
           ' _sLabOrder maps a list position to an SLab index. For example, SelectedIndex 2 reads
           ' _sLabOrder(3).
-          With PlotStructure.Legend.SLab(_sLabOrder(GetCheckedListBox16().SelectedIndex + 1))
+          With PlotStructure.Legend.SymbolLabels(_sLabOrder(GetCheckedListBox16().SelectedIndex + 1))
             .SymbolSize = CInt(GetSpinBox33().Value)
           End With
         ElseIf ctlName = GetSpinBox042().Name Then
-          With PlotStructure.Legend.GLab(0)
+          With PlotStructure.Legend.GroupLabels(0)
             .SymbolSize = CInt(GetSpinBox042().Value)
           End With
         ElseIf ctlName = GetForestSpinBoxTwo().Name Then
           ' GroupOrder maps the selected list position to a GLab index. It is not a direct index
           ' into GLab.
           i = PlotStructure.Legend.GroupOrder(GetCheckedListBox18().SelectedIndex + 1)
-          With PlotStructure.Legend.GLab(i)
+          With PlotStructure.Legend.GroupLabels(i)
             .SymbolSize = CInt(GetForestSpinBoxTwo().Value)
           End With
         ElseIf ctlName = GetSpinBox6().Name Then
           j = PlotStructure.Legend.GroupOrder(GetCheckedListBox18().SelectedIndex + 1)
-          With PlotStructure.Legend.GLab(j)
+          With PlotStructure.Legend.GroupLabels(j)
             .VerticalSpace = CInt(GetSpinBox6().Value)
           End With
         ElseIf ctlName = GetSpinBox3().Name Then
           ' _legendIndexMap maps the selected list position to a TLab index. Entry 0 is set only
           ' through its own spin boxes.
-          With PlotStructure.Legend.TLab(_legendIndexMap(GetCheckedListBox1().SelectedIndex + 1))
+          With PlotStructure.Legend.TextLabels(_legendIndexMap(GetCheckedListBox1().SelectedIndex + 1))
             .VerticalSpace = CInt(GetSpinBox3().Value)
           End With
         ElseIf ctlName = GetSpinBox9().Name Then
-          With PlotStructure.Legend.VLab(_vLabOrder(GetCheckedListBox17().SelectedIndex + 1))
+          With PlotStructure.Legend.ValueLabels2(_vLabOrder(GetCheckedListBox17().SelectedIndex + 1))
             .VerticalSpace = CInt(GetSpinBox9().Value)
           End With
         ElseIf ctlName = GetSpinBox12().Name Then
-          With PlotStructure.Legend.SLab(_sLabOrder(GetCheckedListBox16().SelectedIndex + 1))
+          With PlotStructure.Legend.SymbolLabels(_sLabOrder(GetCheckedListBox16().SelectedIndex + 1))
             .VerticalSpace = CInt(GetSpinBox12().Value)
           End With
         ElseIf ctlName = GetWidthSpin().Name Then
-          With PlotStructure.Legend.TLab(0)
+          With PlotStructure.Legend.TextLabels(0)
             .Width = CInt(GetWidthSpin().Value)
           End With
         ElseIf ctlName = GetLabelWidthSpin().Name Then
-          With PlotStructure.Legend.TLab(_legendIndexMap(GetCheckedListBox1().SelectedIndex + 1))
+          With PlotStructure.Legend.TextLabels(_legendIndexMap(GetCheckedListBox1().SelectedIndex + 1))
             .Width = CInt(GetLabelWidthSpin().Value)
           End With
         ElseIf ctlName = GetLengthSpin().Name Then
-          With PlotStructure.Legend.TLab(0)
+          With PlotStructure.Legend.TextLabels(0)
             .Length = CInt(GetLengthSpin().Value)
           End With
         ElseIf ctlName = GetLabelLengthSpin().Name Then
-          With PlotStructure.Legend.TLab(_legendIndexMap(GetCheckedListBox1().SelectedIndex + 1))
+          With PlotStructure.Legend.TextLabels(_legendIndexMap(GetCheckedListBox1().SelectedIndex + 1))
             .Length = CInt(GetLabelLengthSpin().Value)
           End With
         ElseIf ctlName = GetSpinBox032().Name Then
-          With PlotStructure.Legend.VLab(0)
+          With PlotStructure.Legend.ValueLabels2(0)
             .Width = CInt(GetSpinBox032().Value)
           End With
         ElseIf ctlName = GetSpinBox02().Name Then
-          With PlotStructure.Legend.VLab(_vLabOrder(GetCheckedListBox17().SelectedIndex + 1))
+          With PlotStructure.Legend.ValueLabels2(_vLabOrder(GetCheckedListBox17().SelectedIndex + 1))
             .Width = CInt(GetSpinBox02().Value)
           End With
         ElseIf ctlName = GetSpinBox04().Name Then
-          With PlotStructure.Legend.VLab(0)
+          With PlotStructure.Legend.ValueLabels2(0)
             .Length = CInt(GetSpinBox04().Value)
           End With
         ElseIf ctlName = GetSpinBox013().Name Then
-          With PlotStructure.Legend.VLab(_vLabOrder(GetCheckedListBox17().SelectedIndex + 1))
+          With PlotStructure.Legend.ValueLabels2(_vLabOrder(GetCheckedListBox17().SelectedIndex + 1))
             .Length = CInt(GetSpinBox013().Value)
           End With
         ElseIf ctlName = GetSpinBox012().Name Then

@@ -46,7 +46,7 @@ Partial Public NotInheritable Class ForestPlotFrm
         i = PlotStructure.Legend.GroupOrder(GetCheckedListBox18().SelectedIndex + 1)
         V = GetCheckedListBox18().GetItemChecked(GetCheckedListBox18().SelectedIndex)
 
-        With PlotStructure.Legend.GLab(i)
+        With PlotStructure.Legend.GroupLabels(i)
             If Not V Then
                 .Show = 0
                 GetPanel11().Enabled = False
@@ -174,7 +174,7 @@ Partial Public NotInheritable Class ForestPlotFrm
             Dim LabelCombo As ComboBox = GetTrendLineLabelCombo()
             ChartHelpers.FillComboFromDelimited(LabelCombo, LabelText(i - 1))
             SetTrendLineLabelCombo(CType(LabelCombo, ComboBoxNC))
-            With PlotStructure.Legend.TLab(i)
+            With PlotStructure.Legend.TextLabels(i)
                 If Not V Then
                     .Show = 0
                     GetPanel82().Enabled = False
@@ -226,7 +226,7 @@ Partial Public NotInheritable Class ForestPlotFrm
         ' List entries whose mapped index is outside 1 to NumVLab leave the option controls
         ' showing the previous item.
         If _vLabOrder(i + 1) <= PlotStructure.Legend.NumVLab And _vLabOrder(i + 1) > 0 Then
-            With PlotStructure.Legend.VLab(_vLabOrder(i + 1))
+            With PlotStructure.Legend.ValueLabels2(_vLabOrder(i + 1))
                 If Not V Then
                     .Show = 0
                     GetPanel03().Enabled = False
@@ -264,7 +264,7 @@ Partial Public NotInheritable Class ForestPlotFrm
         V = GetCheckedListBox16().GetItemChecked(i)
         ' Same range rule as the vertical labels: only indexes from 1 to NumSLab are loaded.
         If _sLabOrder(i + 1) <= PlotStructure.Legend.NumSLab And _sLabOrder(i + 1) > 0 Then
-            With PlotStructure.Legend.SLab(_sLabOrder(i + 1))
+            With PlotStructure.Legend.SymbolLabels(_sLabOrder(i + 1))
                 If Not V Then
                     .Show = 0
                     GetPanel114().Enabled = False

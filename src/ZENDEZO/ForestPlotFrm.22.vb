@@ -147,7 +147,7 @@ Partial Public NotInheritable Class ForestPlotFrm
             If PlotStructure.Line(iLine).Active = 1 Then
                 iRefCount += 1
                 _vLabOrder(iRefCount) = iLine
-                If PlotStructure.Legend.VLab(iLine).Show = 0 Then
+                If PlotStructure.Legend.ValueLabels2(iLine).Show = 0 Then
                     tb = False
                 Else
                     tb = True
@@ -160,12 +160,12 @@ Partial Public NotInheritable Class ForestPlotFrm
         For iLine = PlotStructure.NumLines + 1 To PlotStructure.Legend.NumVLab
             iRefCount += 1
             _vLabOrder(iRefCount) = iLine
-            If PlotStructure.Legend.VLab(iLine).Show = 0 Then
+            If PlotStructure.Legend.ValueLabels2(iLine).Show = 0 Then
                 tb = False
             Else
                 tb = True
             End If
-            GetCheckedListBox17().Items.Add(PlotStructure.Legend.VLab(iLine).RefLineLabel, tb)
+            GetCheckedListBox17().Items.Add(PlotStructure.Legend.ValueLabels2(iLine).RefLineLabel, tb)
         Next iLine
         If iRefCount > 0 Then GetCheckedListBox17().SelectedIndex = 0
     End Sub
@@ -199,7 +199,7 @@ Partial Public NotInheritable Class ForestPlotFrm
         For iLine = 1 To PlotStructure.Legend.NumGLab
             Dim ItemLab As String = CurLab & PlotStructure.Legend.GroupOrder(iLine).ToString
             Dim tb As Boolean = True
-            If PlotStructure.Legend.GLab(PlotStructure.Legend.GroupOrder(iLine)).Show = 0 Then tb = False
+            If PlotStructure.Legend.GroupLabels(PlotStructure.Legend.GroupOrder(iLine)).Show = 0 Then tb = False
             GetCheckedListBox18().Items.Add(ItemLab, tb)
         Next
         ' The selection is set only when the list has items. CurR must then be below NumGLab.
@@ -231,7 +231,7 @@ Partial Public NotInheritable Class ForestPlotFrm
             If PlotStructure.ExtraSymbols.Ref(Ite).Active Then
                 iset = iset + 1
                 _sLabOrder(iset) = Ite
-                If PlotStructure.Legend.SLab(Ite).Show = 0 Then
+                If PlotStructure.Legend.SymbolLabels(Ite).Show = 0 Then
                     tb = False
                 Else
                     tb = True

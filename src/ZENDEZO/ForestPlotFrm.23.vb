@@ -292,7 +292,7 @@ Partial Public NotInheritable Class ForestPlotFrm
                 ' The map holds the TLab index for each row. Slot 4 is used for one factor, and
                 ' slots 7 and 8 for more factors.
                 _legendIndexMap(TempCount) = 4 'only one line type
-                If PlotStructure.Legend.TLab(_legendIndexMap(TempCount)).Show = 0 Then
+                If PlotStructure.Legend.TextLabels(_legendIndexMap(TempCount)).Show = 0 Then
                     OKLabel = False
                 Else
                     OKLabel = True
@@ -306,7 +306,7 @@ Partial Public NotInheritable Class ForestPlotFrm
 
                 TempCount = TempCount + 1
                 _legendIndexMap(TempCount) = 7
-                If PlotStructure.Legend.TLab(_legendIndexMap(TempCount)).Show = 0 Then
+                If PlotStructure.Legend.TextLabels(_legendIndexMap(TempCount)).Show = 0 Then
                     OKLabel = False
                 Else
                     OKLabel = True
@@ -319,7 +319,7 @@ Partial Public NotInheritable Class ForestPlotFrm
 
                 TempCount = TempCount + 1
                 _legendIndexMap(TempCount) = 8
-                If PlotStructure.Legend.TLab(_legendIndexMap(TempCount)).Show = 0 Then
+                If PlotStructure.Legend.TextLabels(_legendIndexMap(TempCount)).Show = 0 Then
                     OKLabel = False
                 Else
                     OKLabel = True
@@ -375,7 +375,7 @@ Partial Public NotInheritable Class ForestPlotFrm
         PlotStructure.Legend.NumSLab = PlotStructure.ExtraSymbols.NumRefs
         ' Preserve keeps the existing SLab entries while the array is grown or cut to NumRefs. The
         ' list is refilled only after the resize.
-        ReDim Preserve PlotStructure.Legend.SLab(PlotStructure.ExtraSymbols.NumRefs)
+        ReDim Preserve PlotStructure.Legend.SymbolLabels(PlotStructure.ExtraSymbols.NumRefs)
 
         FillExtraRefList(ListPosition)
 
@@ -422,16 +422,16 @@ Partial Public NotInheritable Class ForestPlotFrm
         Dim templabel(OldNumVLab) As LegendStructures.LegendGroupType
 
         For counter = 0 To PlotStructure.Legend.NumVLab
-            templabel(counter) = PlotStructure.Legend.VLab(counter).Clone
+            templabel(counter) = PlotStructure.Legend.ValueLabels2(counter).Clone
         Next
 
         PlotStructure.Legend.NumVLab = PlotStructure.NumLines + PlotStructure.NumExtraLines
 
-        ReDim PlotStructure.Legend.VLab(PlotStructure.Legend.NumVLab)
+        ReDim PlotStructure.Legend.ValueLabels2(PlotStructure.Legend.NumVLab)
         ' This copies the first NumLines+1 labels as they were, so it relies on OldNumVLab being
         ' at least NumLines.
         For counter = 0 To PlotStructure.NumLines
-            PlotStructure.Legend.VLab(counter) = templabel(counter).Clone
+            PlotStructure.Legend.ValueLabels2(counter) = templabel(counter).Clone
         Next
 
         LimitCounter = PlotStructure.NumLines
@@ -454,24 +454,24 @@ Partial Public NotInheritable Class ForestPlotFrm
             LimitCounter = LimitCounter + 1
 
             If TempInteger > 0 Then
-                PlotStructure.Legend.VLab(LimitCounter) = templabel(TempInteger).Clone
+                PlotStructure.Legend.ValueLabels2(LimitCounter) = templabel(TempInteger).Clone
             Else
-                PlotStructure.Legend.VLab(LimitCounter).TxT.Text(1) = AddonLineLabel
-                PlotStructure.Legend.VLab(LimitCounter).TxT.ResetFont(1)
-                PlotStructure.Legend.VLab(LimitCounter).Title.Text(1) = StringTable.ReadString(50523)
-                PlotStructure.Legend.VLab(LimitCounter).Title.ResetFont(1)
+                PlotStructure.Legend.ValueLabels2(LimitCounter).TxT.Text(1) = AddonLineLabel
+                PlotStructure.Legend.ValueLabels2(LimitCounter).TxT.ResetFont(1)
+                PlotStructure.Legend.ValueLabels2(LimitCounter).Title.Text(1) = StringTable.ReadString(50523)
+                PlotStructure.Legend.ValueLabels2(LimitCounter).Title.ResetFont(1)
 
-                PlotStructure.Legend.VLab(LimitCounter).CustomFont = 0
-                PlotStructure.Legend.VLab(LimitCounter).CustomFont = 0
-                PlotStructure.Legend.VLab(LimitCounter).CustomLabel = 0
-                PlotStructure.Legend.VLab(LimitCounter).CustomLayout = 0
+                PlotStructure.Legend.ValueLabels2(LimitCounter).CustomFont = 0
+                PlotStructure.Legend.ValueLabels2(LimitCounter).CustomFont = 0
+                PlotStructure.Legend.ValueLabels2(LimitCounter).CustomLabel = 0
+                PlotStructure.Legend.ValueLabels2(LimitCounter).CustomLayout = 0
 
 
-                PlotStructure.Legend.VLab(LimitCounter).Length = 20
+                PlotStructure.Legend.ValueLabels2(LimitCounter).Length = 20
                 ' New line labels start hidden.
-                PlotStructure.Legend.VLab(LimitCounter).Show = 0
-                PlotStructure.Legend.VLab(LimitCounter).Width = 1
-                PlotStructure.Legend.VLab(LimitCounter).RefLineLabel = AddonLineLabel
+                PlotStructure.Legend.ValueLabels2(LimitCounter).Show = 0
+                PlotStructure.Legend.ValueLabels2(LimitCounter).Width = 1
+                PlotStructure.Legend.ValueLabels2(LimitCounter).RefLineLabel = AddonLineLabel
             End If
 
         Next

@@ -33,7 +33,7 @@ Namespace ZENDEZO
             PlotInput.SPL.NumRows = PlotStructure.DataLimits.NumGrp1s * PlotStructure.DataLimits.NumGrp2s + 1
             ForestData.NumRows = PlotStructure.DataLimits.NumGrp1s * PlotStructure.DataLimits.NumGrp2s + 1
 
-            PlotInput.SPL.Labels.InitLabels()
+            PlotInput.SPL.Labels.LoadLabels()
 
 
             ' ReDim(n) makes indices 0 to n. Every loop here starts at 1, so index 0 is never

@@ -58,13 +58,13 @@ Partial Public NotInheritable Class GSOneSurvNI
     StagesPlot.Overlay = 0
     StagesPlot.Labels.XVar = Reporting.StringTable.ReadString(193437)
     StagesPlot.Labels.YVar = Reporting.StringTable.ReadString(567892)
-    StagesPlot.Labels.T = Reporting.StringTable.ReadString(567922)
+    StagesPlot.Labels.LabelT = Reporting.StringTable.ReadString(567922)
     StagesPlot.DataLabelVar = 0
-    StagesPlot.Labels.X = StagesPlot.Labels.XVar
-    StagesPlot.Labels.Y = StagesPlot.Labels.YVar
-    StagesPlot.Labels.T1 = ""
-    StagesPlot.OutMsg = StagesPlot.Labels.T
-    StagesPlot.Labels.SetOptions(0, 0, 0)
+    StagesPlot.Labels.LabelX = StagesPlot.Labels.XVar
+    StagesPlot.Labels.LabelY = StagesPlot.Labels.YVar
+    StagesPlot.Labels.TextLabel1 = ""
+    StagesPlot.OutMsg = StagesPlot.Labels.LabelT
+    StagesPlot.Labels.LoadVariableInfo(0, 0, 0)
     ''---
     Dim RArray() As Reporting.LegendStructures.PlotArrayType
     With _panelObjects(OfsPlot)
@@ -219,14 +219,14 @@ Partial Public NotInheritable Class GSOneSurvNI
     StagesPlot.Overlay = 0
     StagesPlot.Labels.XVar = Reporting.StringTable.ReadString(193483) 'ONLY NEED THIS ONE UNIQUE CAPTION
     StagesPlot.Labels.YVar = Reporting.StringTable.ReadString(567892)
-    StagesPlot.Labels.T = Reporting.StringTable.ReadString(567922)
+    StagesPlot.Labels.LabelT = Reporting.StringTable.ReadString(567922)
     StagesPlot.DataLabelVar = 0
-    StagesPlot.Labels.X = StagesPlot.Labels.XVar
-    StagesPlot.Labels.Y = StagesPlot.Labels.YVar
-    StagesPlot.Labels.T1 = ""
+    StagesPlot.Labels.LabelX = StagesPlot.Labels.XVar
+    StagesPlot.Labels.LabelY = StagesPlot.Labels.YVar
+    StagesPlot.Labels.TextLabel1 = ""
 
-    StagesPlot.OutMsg = StagesPlot.Labels.T
-    StagesPlot.Labels.SetOptions(0, 0, 0)
+    StagesPlot.OutMsg = StagesPlot.Labels.LabelT
+    StagesPlot.Labels.LoadVariableInfo(0, 0, 0)
     ''---
     Dim RArray() As Reporting.LegendStructures.PlotArrayType
     With _panelObjects(OfsPlot)

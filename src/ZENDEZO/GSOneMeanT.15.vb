@@ -73,19 +73,19 @@ Partial Public NotInheritable Class GSOneMeanT
             'These variables are used to draw the plots on the screen
             .XVar = "Observation Times"
             .YVar = "Z-Score"
-            .T = "One-Sample (or Paired) T-Test Sequential Analysis Chart with Timescale Included"
+            .LabelT = "One-Sample (or Paired) T-Test Sequential Analysis Chart with Timescale Included"
         End With
         TempPanObj.DataLabelVar = 0
         With TempPanObj.Labels
             ' These variables are used to draw on the screen
-            .X = .XVar
-            .Y = .YVar
-            .T1 = ""
+            .LabelX = .XVar
+            .LabelY = .YVar
+            .TextLabel1 = ""
         End With
 
         ' This must follow the assignment of Labels.T, because the message is a copy of the title.
-        TempPanObj.OutMsg = TempPanObj.Labels.T
-        TempPanObj.Labels.ResetFormats(0, 0, 0)
+        TempPanObj.OutMsg = TempPanObj.Labels.LabelT
+        TempPanObj.Labels.LoadVariableInfo(0, 0, 0)
 
         Dim PlotArray() As LegendStructures.PlotArrayType
 
@@ -267,18 +267,18 @@ Partial Public NotInheritable Class GSOneMeanT
             'These variables are used to draw the plots on the screen
             .XVar = "Actual Sample Sizes"
             .YVar = "Z-Score"
-            .T = "One-Sample (or Paired) T-Test Sequential Analysis Chart with Timescale Included"
+            .LabelT = "One-Sample (or Paired) T-Test Sequential Analysis Chart with Timescale Included"
         End With
         TempPanObj.DataLabelVar = 0
         With TempPanObj.Labels
             ' These variables are used to draw on the screen
-            .X = .XVar
-            .Y = .YVar
-            .T1 = ""
+            .LabelX = .XVar
+            .LabelY = .YVar
+            .TextLabel1 = ""
         End With
 
-        TempPanObj.OutMsg = TempPanObj.Labels.T
-        TempPanObj.Labels.ResetFormats(0, 0, 0)
+        TempPanObj.OutMsg = TempPanObj.Labels.LabelT
+        TempPanObj.Labels.LoadVariableInfo(0, 0, 0)
 
         Dim PlotArray() As LegendStructures.PlotArrayType
 

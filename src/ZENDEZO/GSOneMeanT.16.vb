@@ -88,13 +88,13 @@ Partial Public NotInheritable Class GSOneMeanT
         In1.Overlay = 0
         In1.Labels.XVar = StringTable.ReadString(193437)
         In1.Labels.YVar = StringTable.ReadString(567907)
-        In1.Labels.T = StringTable.ReadString(567922)
+        In1.Labels.LabelT = StringTable.ReadString(567922)
         In1.DataLabelVar = 0
-        In1.Labels.X = In1.Labels.XVar
-        In1.Labels.Y = In1.Labels.YVar
-        In1.Labels.T1 = ""
-        In1.OutMsg = In1.Labels.T
-        In1.Labels.SetScale(0, 0, 0)
+        In1.Labels.LabelX = In1.Labels.XVar
+        In1.Labels.LabelY = In1.Labels.YVar
+        In1.Labels.TextLabel1 = ""
+        In1.OutMsg = In1.Labels.LabelT
+        In1.Labels.LoadVariableInfo(0, 0, 0)
         With Panels(plotFsign)
             In1.PlotSubType = .PlotSubType
             In1.ShowRadiusPct = .ShowRadiusPct

@@ -79,14 +79,14 @@ Partial Public NotInheritable Class GSOneMeanTNI
 
             PlotA.Labels.XVar = StringTable.ReadString(193426)
             PlotA.Labels.YVar = StringTable.ReadString(567907)
-            PlotA.Labels.T = StringTable.ReadString(567922)
+            PlotA.Labels.LabelT = StringTable.ReadString(567922)
             PlotA.DataLabelVar = 0
-            PlotA.Labels.X = PlotA.Labels.XVar
-            PlotA.Labels.Y = PlotA.Labels.YVar
-            PlotA.Labels.T1 = ""
-            PlotA.OutMsg = PlotA.Labels.T
+            PlotA.Labels.LabelX = PlotA.Labels.XVar
+            PlotA.Labels.LabelY = PlotA.Labels.YVar
+            PlotA.Labels.TextLabel1 = ""
+            PlotA.OutMsg = PlotA.Labels.LabelT
 
-            PlotA.Labels.InitAxisFontText(0, 0, 0)
+            PlotA.Labels.LoadVariableInfo(0, 0, 0)
 
             PlotA.PlotSubType = PanelObjects(TPlotType).PlotSubType
             PlotA.ShowRadiusPct = PanelObjects(TPlotType).ShowRadiusPct
@@ -255,14 +255,14 @@ Partial Public NotInheritable Class GSOneMeanTNI
 
             PlotA.Labels.XVar = StringTable.ReadString(193410)
             PlotA.Labels.YVar = StringTable.ReadString(567907)
-            PlotA.Labels.T = StringTable.ReadString(567922)
+            PlotA.Labels.LabelT = StringTable.ReadString(567922)
             PlotA.DataLabelVar = 0
-            PlotA.Labels.X = PlotA.Labels.XVar
-            PlotA.Labels.Y = PlotA.Labels.YVar
-            PlotA.Labels.T1 = ""
-            PlotA.OutMsg = PlotA.Labels.T
+            PlotA.Labels.LabelX = PlotA.Labels.XVar
+            PlotA.Labels.LabelY = PlotA.Labels.YVar
+            PlotA.Labels.TextLabel1 = ""
+            PlotA.OutMsg = PlotA.Labels.LabelT
 
-            PlotA.Labels.InitAxisFontText(0, 0, 0)
+            PlotA.Labels.LoadVariableInfo(0, 0, 0)
 
             PlotA.PlotSubType = PanelObjects(TPlotType).PlotSubType
             PlotA.ShowRadiusPct = PanelObjects(TPlotType).ShowRadiusPct

@@ -80,19 +80,19 @@ Partial Public NotInheritable Class GSOneMeanTNI
 
         inparm.Labels.XVar = "N"
         inparm.Labels.YVar = "Z"
-        inparm.Labels.T = "Lower T1 Plot"
+        inparm.Labels.LabelT = "Lower T1 Plot"
 
 
         inparm.DataLabelVar = 0 'Indicate that Text() holds X values
 
 
-        inparm.Labels.X = inparm.Labels.XVar
-        inparm.Labels.Y = inparm.Labels.YVar
-        inparm.Labels.T1 = ""
+        inparm.Labels.LabelX = inparm.Labels.XVar
+        inparm.Labels.LabelY = inparm.Labels.YVar
+        inparm.Labels.TextLabel1 = ""
 
-        inparm.OutMsg = inparm.Labels.T
+        inparm.OutMsg = inparm.Labels.LabelT
 
-        inparm.Labels.ConvertZTLabelsToT(False, 0, 0)
+        inparm.Labels.LoadVariableInfo(False, 0, 0)
 
 
         inparm.PlotSubType = PanelObjects(PlotPB).PlotSubType

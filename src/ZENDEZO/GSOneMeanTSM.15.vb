@@ -51,13 +51,13 @@ Partial Public NotInheritable Class GSOneMeanTSM
 		PInParms.Overlay = 0
 		PInParms.Labels.XVar = StringTable.ReadString(193426)
 		PInParms.Labels.YVar = StringTable.ReadString(567907)
-		PInParms.Labels.T = StringTable.ReadString(567922)
+		PInParms.Labels.LabelT = StringTable.ReadString(567922)
 		PInParms.DataLabelVar = 0
-		PInParms.Labels.X = PInParms.Labels.XVar
-		PInParms.Labels.Y = PInParms.Labels.YVar
-		PInParms.Labels.T1 = ""
-		PInParms.OutMsg = PInParms.Labels.T
-		PInParms.Labels.SetDefaults(0, 0, 0)
+		PInParms.Labels.LabelX = PInParms.Labels.XVar
+		PInParms.Labels.LabelY = PInParms.Labels.YVar
+		PInParms.Labels.TextLabel1 = ""
+		PInParms.OutMsg = PInParms.Labels.LabelT
+		PInParms.Labels.LoadVariableInfo(0, 0, 0)
 
 		'Copy basic user options information to the parameters used to create this plot
         PInParms.PlotSubType = PanelObjects(PlotNum).PlotSubType
@@ -209,13 +209,13 @@ Partial Public NotInheritable Class GSOneMeanTSM
 		PInParms.Overlay = 0
 		PInParms.Labels.XVar = StringTable.ReadString(193410)
 		PInParms.Labels.YVar = StringTable.ReadString(567907)
-		PInParms.Labels.T = StringTable.ReadString(567922)
+		PInParms.Labels.LabelT = StringTable.ReadString(567922)
 		PInParms.DataLabelVar = 0
-		PInParms.Labels.X = PInParms.Labels.XVar
-		PInParms.Labels.Y = PInParms.Labels.YVar
-		PInParms.Labels.T1 = ""
-		PInParms.OutMsg = PInParms.Labels.T
-		PInParms.Labels.SetDefaults(0, 0, 0)
+		PInParms.Labels.LabelX = PInParms.Labels.XVar
+		PInParms.Labels.LabelY = PInParms.Labels.YVar
+		PInParms.Labels.TextLabel1 = ""
+		PInParms.OutMsg = PInParms.Labels.LabelT
+		PInParms.Labels.LoadVariableInfo(0, 0, 0)
 
 		Dim Plots() As LegendStructures.PlotArrayType
 

@@ -74,16 +74,16 @@ Partial Public NotInheritable Class GSOneMeanTSM
         '         3=Text       6=Expanded output
         p.Labels.XVar = "Look"
         p.Labels.YVar = "Z"
-        p.Labels.T = "Design Z Boundary Graph"
+        p.Labels.LabelT = "Design Z Boundary Graph"
         p.DataLabelVar = 0
 
-        p.Labels.X = p.Labels.XVar
-        p.Labels.Y = p.Labels.YVar
-        p.Labels.T1 = ""
-        p.OutMsg = p.Labels.T
+        p.Labels.LabelX = p.Labels.XVar
+        p.Labels.LabelY = p.Labels.YVar
+        p.Labels.TextLabel1 = ""
+        p.OutMsg = p.Labels.LabelT
 
         'Intialize Variable Legend and Variable labels for Summary Statistics
-        p.Labels.VL(0, 0, 0)
+        p.Labels.LoadVariableInfo(0, 0, 0)
 
         With p
             .PlotSubType = PanelObjects(objGraphID).PlotSubType

@@ -62,13 +62,13 @@ Partial Public NotInheritable Class GSOneMeanZ
         InParms.Overlay = 0
         InParms.Labels.XVar = StringTable.ReadString(193410)
         InParms.Labels.YVar = StringTable.ReadString(567892)
-        InParms.Labels.T = StringTable.ReadString(567922)
+        InParms.Labels.LabelT = StringTable.ReadString(567922)
         InParms.DataLabelVar = 0
-        InParms.Labels.X = InParms.Labels.XVar
-        InParms.Labels.Y = InParms.Labels.YVar
-        InParms.Labels.T1 = ""
-        InParms.OutMsg = InParms.Labels.T
-        InParms.Labels.LabelsAssignment(0, 0, 0)
+        InParms.Labels.LabelX = InParms.Labels.XVar
+        InParms.Labels.LabelY = InParms.Labels.YVar
+        InParms.Labels.TextLabel1 = ""
+        InParms.OutMsg = InParms.Labels.LabelT
+        InParms.Labels.LoadVariableInfo(0, 0, 0)
         InParms.PlotSubType = _panelObjects(G).PlotSubType
         InParms.ShowRadiusPct = _panelObjects(G).ShowRadiusPct
         InParms.ShowAlpha = _panelObjects(G).ShowAlpha
@@ -211,13 +211,13 @@ Partial Public NotInheritable Class GSOneMeanZ
         InParms.Overlay = 0
         InParms.Labels.XVar = StringTable.ReadString(193437)
         InParms.Labels.YVar = StringTable.ReadString(567892)
-        InParms.Labels.T = StringTable.ReadString(567922)
+        InParms.Labels.LabelT = StringTable.ReadString(567922)
         InParms.DataLabelVar = 0
-        InParms.Labels.X = InParms.Labels.XVar
-        InParms.Labels.Y = InParms.Labels.YVar
-        InParms.Labels.T1 = ""
-        InParms.OutMsg = InParms.Labels.T
-        InParms.Labels.LabelsAssignment(0, 0, 0)
+        InParms.Labels.LabelX = InParms.Labels.XVar
+        InParms.Labels.LabelY = InParms.Labels.YVar
+        InParms.Labels.TextLabel1 = ""
+        InParms.OutMsg = InParms.Labels.LabelT
+        InParms.Labels.LoadVariableInfo(0, 0, 0)
         InParms.PlotSubType = _panelObjects(G).PlotSubType
         InParms.ShowRadiusPct = _panelObjects(G).ShowRadiusPct
         InParms.ShowAlpha = _panelObjects(G).ShowAlpha

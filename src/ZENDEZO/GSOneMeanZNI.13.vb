@@ -73,14 +73,14 @@ Partial Public NotInheritable Class GSOneMeanZNI
         A.Overlay = 0
         A.Labels.XVar = "Sample Size"
         A.Labels.YVar = ZStat
-        A.Labels.T = ZStats
+        A.Labels.LabelT = ZStats
         A.DataLabelVar = 0
-        A.Labels.X = A.Labels.XVar
-        A.Labels.Y = A.Labels.YVar
-        A.Labels.T1 = NONE
-        A.OutMsg = A.Labels.T
+        A.Labels.LabelX = A.Labels.XVar
+        A.Labels.LabelY = A.Labels.YVar
+        A.Labels.TextLabel1 = NONE
+        A.OutMsg = A.Labels.LabelT
 
-        A.Labels.SetTextLabels(0, 0, 0)
+        A.Labels.LoadVariableInfo(0, 0, 0)
 
         'Set all data needed for the tTypes' plot
 
@@ -265,14 +265,14 @@ Partial Public NotInheritable Class GSOneMeanZNI
         A.Overlay = 0
         A.Labels.XVar = InfoStr
         A.Labels.YVar = ZStat
-        A.Labels.T = ZStats
+        A.Labels.LabelT = ZStats
         A.DataLabelVar = 0
-        A.Labels.X = A.Labels.XVar
-        A.Labels.Y = A.Labels.YVar
-        A.Labels.T1 = NONE
-        A.OutMsg = A.Labels.T
+        A.Labels.LabelX = A.Labels.XVar
+        A.Labels.LabelY = A.Labels.YVar
+        A.Labels.TextLabel1 = NONE
+        A.OutMsg = A.Labels.LabelT
 
-        A.Labels.SetTextLabels(0, 0, 0)
+        A.Labels.LoadVariableInfo(0, 0, 0)
 
         'Set all data needed for the tTypes' plot
 

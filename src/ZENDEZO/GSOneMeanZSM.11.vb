@@ -59,13 +59,13 @@ Partial Public NotInheritable Class GSOneMeanZSM
 		SpParms.Overlay = 0
 		SpParms.Labels.XVar = "n1"
 		SpParms.Labels.YVar = TRow
-		SpParms.Labels.T = TRow
+		SpParms.Labels.LabelT = TRow
 		SpParms.DataLabelVar = 0
-		SpParms.Labels.X = SpParms.Labels.XVar
-		SpParms.Labels.Y = SpParms.Labels.YVar
-		SpParms.Labels.T1 = ""
-		SpParms.OutMsg = SpParms.Labels.T
-		SpParms.Labels.GetIxs(0, 0, 0)
+		SpParms.Labels.LabelX = SpParms.Labels.XVar
+		SpParms.Labels.LabelY = SpParms.Labels.YVar
+		SpParms.Labels.TextLabel1 = ""
+		SpParms.OutMsg = SpParms.Labels.LabelT
+		SpParms.Labels.LoadVariableInfo(0, 0, 0)
 		With _panelItems(TRowIx)
 			SpParms.PlotSubType = .PlotSubType
 			SpParms.ShowRadiusPct = .ShowRadiusPct
@@ -218,13 +218,13 @@ Partial Public NotInheritable Class GSOneMeanZSM
 		SpParms.Overlay = 0
 		SpParms.Labels.XVar = "Info_info"
 		SpParms.Labels.YVar = TRow
-		SpParms.Labels.T = TRow
+		SpParms.Labels.LabelT = TRow
 		SpParms.DataLabelVar = 0
-		SpParms.Labels.X = SpParms.Labels.XVar
-		SpParms.Labels.Y = SpParms.Labels.YVar
-		SpParms.Labels.T1 = ""
-		SpParms.OutMsg = SpParms.Labels.T
-		SpParms.Labels.GetIxs(0, 0, 0)
+		SpParms.Labels.LabelX = SpParms.Labels.XVar
+		SpParms.Labels.LabelY = SpParms.Labels.YVar
+		SpParms.Labels.TextLabel1 = ""
+		SpParms.OutMsg = SpParms.Labels.LabelT
+		SpParms.Labels.LoadVariableInfo(0, 0, 0)
 		With _panelItems(TRowIx)
 			SpParms.PlotSubType = .PlotSubType
 			SpParms.ShowRadiusPct = .ShowRadiusPct

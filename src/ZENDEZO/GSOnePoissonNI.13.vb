@@ -67,14 +67,14 @@ Partial Public NotInheritable Class GSOnePoissonNI
 
         Sp.Labels.XVar = "Count"
         Sp.Labels.YVar = "Z-Value"
-        Sp.Labels.T = "Z-Values Versus Count"
+        Sp.Labels.LabelT = "Z-Values Versus Count"
         Sp.DataLabelVar = 0
-        Sp.Labels.X = Sp.Labels.XVar
-        Sp.Labels.Y = Sp.Labels.YVar
-        Sp.Labels.T1 = ""
-        Sp.OutMsg = Sp.Labels.T
+        Sp.Labels.LabelX = Sp.Labels.XVar
+        Sp.Labels.LabelY = Sp.Labels.YVar
+        Sp.Labels.TextLabel1 = ""
+        Sp.OutMsg = Sp.Labels.LabelT
 
-        Sp.Labels.[ReDim](0, 0, 0)
+        Sp.Labels.LoadVariableInfo(0, 0, 0)
 
         Sp.PlotSubType = _panelObjects(WMF_Flow_Chart).PlotSubType
         Sp.ShowRadiusPct = _panelObjects(WMF_Flow_Chart).ShowRadiusPct
@@ -238,14 +238,14 @@ Partial Public NotInheritable Class GSOnePoissonNI
 
         Sp.Labels.XVar = "Information"
         Sp.Labels.YVar = "Z-Value"
-        Sp.Labels.T = "Z-Values Versus Count"
+        Sp.Labels.LabelT = "Z-Values Versus Count"
         Sp.DataLabelVar = 0
-        Sp.Labels.X = Sp.Labels.XVar
-        Sp.Labels.Y = Sp.Labels.YVar
-        Sp.Labels.T1 = ""
-        Sp.OutMsg = Sp.Labels.T
+        Sp.Labels.LabelX = Sp.Labels.XVar
+        Sp.Labels.LabelY = Sp.Labels.YVar
+        Sp.Labels.TextLabel1 = ""
+        Sp.OutMsg = Sp.Labels.LabelT
 
-        Sp.Labels.[ReDim](0, 0, 0)
+        Sp.Labels.LoadVariableInfo(0, 0, 0)
 
         Sp.PlotSubType = _panelObjects(WMF_Flow_Chart).PlotSubType
         Sp.ShowRadiusPct = _panelObjects(WMF_Flow_Chart).ShowRadiusPct

@@ -64,15 +64,15 @@ Partial Public NotInheritable Class GSOnePoissonSM
         SpInParmData.Overlay = 0
         SpInParmData.Labels.XVar = StringTable.ReadString(193410)
         SpInParmData.Labels.YVar = StringTable.ReadString(567892)
-        SpInParmData.Labels.T = StringTable.ReadString(567922)
+        SpInParmData.Labels.LabelT = StringTable.ReadString(567922)
 
         SpInParmData.DataLabelVar = 0
-        SpInParmData.Labels.X = SpInParmData.Labels.XVar
-        SpInParmData.Labels.Y = SpInParmData.Labels.YVar
-        SpInParmData.Labels.T1 = ""
-        SpInParmData.OutMsg = SpInParmData.Labels.T
+        SpInParmData.Labels.LabelX = SpInParmData.Labels.XVar
+        SpInParmData.Labels.LabelY = SpInParmData.Labels.YVar
+        SpInParmData.Labels.TextLabel1 = ""
+        SpInParmData.OutMsg = SpInParmData.Labels.LabelT
 
-        SpInParmData.Labels.Initialize(0, 0, 0)
+        SpInParmData.Labels.LoadVariableInfo(0, 0, 0)
         ' Stages are 1-based, so element 0 is never filled. _subjects, BoundaryFlags and the
         ' ZIndex look's boundary, InfoVal, N1 and N2 arrays must all reach index NumRows1.
         Dim PlotArray(NumRows1) As LegendStructures.PlotArrayType
@@ -231,15 +231,15 @@ Partial Public NotInheritable Class GSOnePoissonSM
         SpInParmData.Overlay = 0
         SpInParmData.Labels.XVar = StringTable.ReadString(193437)
         SpInParmData.Labels.YVar = StringTable.ReadString(567892)
-        SpInParmData.Labels.T = StringTable.ReadString(567922)
+        SpInParmData.Labels.LabelT = StringTable.ReadString(567922)
 
         SpInParmData.DataLabelVar = 0
-        SpInParmData.Labels.X = SpInParmData.Labels.XVar
-        SpInParmData.Labels.Y = SpInParmData.Labels.YVar
-        SpInParmData.Labels.T1 = ""
-        SpInParmData.OutMsg = SpInParmData.Labels.T
+        SpInParmData.Labels.LabelX = SpInParmData.Labels.XVar
+        SpInParmData.Labels.LabelY = SpInParmData.Labels.YVar
+        SpInParmData.Labels.TextLabel1 = ""
+        SpInParmData.OutMsg = SpInParmData.Labels.LabelT
 
-        SpInParmData.Labels.Initialize(0, 0, 0)
+        SpInParmData.Labels.LoadVariableInfo(0, 0, 0)
         Dim PlotArray(NumRows1) As LegendStructures.PlotArrayType
         With _panelObjects(PlotIndex1)
             SpInParmData.PlotSubType = .PlotSubType : SpInParmData.ShowRadiusPct = .ShowRadiusPct

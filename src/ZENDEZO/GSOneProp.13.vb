@@ -62,13 +62,13 @@ Partial Public NotInheritable Class GSOneProp
 			.Overlay = 0
 			.Labels.XVar = StringTable.ReadString(193426)
 			.Labels.YVar = StringTable.ReadString(567892)
-			.Labels.T = StringTable.ReadString(567922)
+			.Labels.LabelT = StringTable.ReadString(567922)
 			.DataLabelVar = 0
-			.Labels.X = .Labels.XVar
-			.Labels.Y = .Labels.YVar
-			.Labels.T1 = ""
-			.OutMsg = .Labels.T
-			.Labels.ResetLayout(0, 0, 0)
+			.Labels.LabelX = .Labels.XVar
+			.Labels.LabelY = .Labels.YVar
+			.Labels.TextLabel1 = ""
+			.OutMsg = .Labels.LabelT
+			.Labels.LoadVariableInfo(0, 0, 0)
 		End With
 		With _panelObjects(WhP)
 			parms.PlotSubType = .PlotSubType
@@ -218,13 +218,13 @@ Partial Public NotInheritable Class GSOneProp
 			.Overlay = 0
 			.Labels.XVar = StringTable.ReadString(193410)
 			.Labels.YVar = StringTable.ReadString(567892)
-			.Labels.T = StringTable.ReadString(567922)
+			.Labels.LabelT = StringTable.ReadString(567922)
 			.DataLabelVar = 0
-			.Labels.X = .Labels.XVar
-			.Labels.Y = .Labels.YVar
-			.Labels.T1 = ""
-			.OutMsg = .Labels.T
-			.Labels.ResetLayout(0, 0, 0)
+			.Labels.LabelX = .Labels.XVar
+			.Labels.LabelY = .Labels.YVar
+			.Labels.TextLabel1 = ""
+			.OutMsg = .Labels.LabelT
+			.Labels.LoadVariableInfo(0, 0, 0)
 		End With
 		With _panelObjects(WhP)
 			parms.PlotSubType = .PlotSubType

@@ -73,16 +73,16 @@ Partial Public NotInheritable Class GSOneProp
         'Labels
         SPInSpecs.Labels.XVar = StringTable.ReadString(193437)
         SPInSpecs.Labels.YVar = StringTable.ReadString(567892)
-        SPInSpecs.Labels.T = StringTable.ReadString(567922)
+        SPInSpecs.Labels.LabelT = StringTable.ReadString(567922)
 
         SPInSpecs.DataLabelVar = 0
-        SPInSpecs.Labels.X = SPInSpecs.Labels.XVar
-        SPInSpecs.Labels.Y = SPInSpecs.Labels.YVar
-        SPInSpecs.Labels.T1 = ""
-        SPInSpecs.OutMsg = SPInSpecs.Labels.T
+        SPInSpecs.Labels.LabelX = SPInSpecs.Labels.XVar
+        SPInSpecs.Labels.LabelY = SPInSpecs.Labels.YVar
+        SPInSpecs.Labels.TextLabel1 = ""
+        SPInSpecs.OutMsg = SPInSpecs.Labels.LabelT
 
         'Basic labels.
-        SPInSpecs.Labels.Initialize(0, 0, 0)
+        SPInSpecs.Labels.LoadVariableInfo(0, 0, 0)
 
         'Pick the Defaults from the sheet.
         SPInSpecs.PlotSubType = _panelObjects(FutileActiveRow).PlotSubType

@@ -59,13 +59,13 @@ Partial Public NotInheritable Class GSOnePropNI
         SP.Overlay = 0
         SP.Labels.XVar = "Number Not Responding"
         SP.Labels.YVar = "Reference Response Rate"
-        SP.Labels.T = ""
+        SP.Labels.LabelT = ""
         SP.DataLabelVar = 0
-        SP.Labels.X = SP.Labels.XVar
-        SP.Labels.Y = SP.Labels.YVar
-        SP.Labels.T1 = ""
-        SP.OutMsg = SP.Labels.T
-        SP.Labels.Center(0, 0, 0)
+        SP.Labels.LabelX = SP.Labels.XVar
+        SP.Labels.LabelY = SP.Labels.YVar
+        SP.Labels.TextLabel1 = ""
+        SP.OutMsg = SP.Labels.LabelT
+        SP.Labels.LoadVariableInfo(0, 0, 0)
         Dim P() As PlotArrayType
         Dim q As Integer
         With _panelObjects(pcgs1)
@@ -217,13 +217,13 @@ Partial Public NotInheritable Class GSOnePropNI
         SP.Overlay = 0
         SP.Labels.XVar = "Patient or Event Number"
         SP.Labels.YVar = "Reference Response Rate"
-        SP.Labels.T = ""
+        SP.Labels.LabelT = ""
         SP.DataLabelVar = 0
-        SP.Labels.X = SP.Labels.XVar
-        SP.Labels.Y = SP.Labels.YVar
-        SP.Labels.T1 = ""
-        SP.OutMsg = SP.Labels.T
-        SP.Labels.Center(0, 0, 0)
+        SP.Labels.LabelX = SP.Labels.XVar
+        SP.Labels.LabelY = SP.Labels.YVar
+        SP.Labels.TextLabel1 = ""
+        SP.OutMsg = SP.Labels.LabelT
+        SP.Labels.LoadVariableInfo(0, 0, 0)
         Dim P() As PlotArrayType
         Dim q As Integer
         With _panelObjects(pcgs1)

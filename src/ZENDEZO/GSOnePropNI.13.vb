@@ -56,12 +56,12 @@ Partial Public NotInheritable Class GSOnePropNI
 		GSParms.Overlay = 0
 		GSParms.Labels.XVar = Reporting.StringTable.ReadString(193437)
 		GSParms.Labels.YVar = Reporting.StringTable.ReadString(567892)
-		GSParms.Labels.T = Reporting.StringTable.ReadString(567922)
+		GSParms.Labels.LabelT = Reporting.StringTable.ReadString(567922)
 		GSParms.DataLabelVar = 0
-		GSParms.Labels.X = GSParms.Labels.XVar
-		GSParms.Labels.Y = GSParms.Labels.YVar
-		GSParms.Labels.T1 = "" : GSParms.OutMsg = GSParms.Labels.T
-		GSParms.Labels.SetDefaults(0, 0, 0)
+		GSParms.Labels.LabelX = GSParms.Labels.XVar
+		GSParms.Labels.LabelY = GSParms.Labels.YVar
+		GSParms.Labels.TextLabel1 = "" : GSParms.OutMsg = GSParms.Labels.LabelT
+		GSParms.Labels.LoadVariableInfo(0, 0, 0)
 
 
 		'Assign values to the PltDisp variables

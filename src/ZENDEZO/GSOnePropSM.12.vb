@@ -68,13 +68,13 @@ Partial Public NotInheritable Class GSOnePropSM
         'Labels
         SpIn.Labels.XVar = Reporting.StringTable.ReadString(193426)
         SpIn.Labels.YVar = Reporting.StringTable.ReadString(567892)
-        SpIn.Labels.T = Reporting.StringTable.ReadString(567922)
+        SpIn.Labels.LabelT = Reporting.StringTable.ReadString(567922)
         SpIn.DataLabelVar = 0
-        SpIn.Labels.X = SpIn.Labels.XVar
-        SpIn.Labels.Y = SpIn.Labels.YVar
-        SpIn.Labels.T1 = ""
-        SpIn.OutMsg = SpIn.Labels.T
-        SpIn.Labels.ApplyDefaults(0, 0, 0)
+        SpIn.Labels.LabelX = SpIn.Labels.XVar
+        SpIn.Labels.LabelY = SpIn.Labels.YVar
+        SpIn.Labels.TextLabel1 = ""
+        SpIn.OutMsg = SpIn.Labels.LabelT
+        SpIn.Labels.LoadVariableInfo(0, 0, 0)
 
         SpIn.PlotSubType = _panelObjects(g).PlotSubType
         SpIn.ShowRadiusPct = _panelObjects(g).ShowRadiusPct
@@ -243,13 +243,13 @@ Partial Public NotInheritable Class GSOnePropSM
         'Labels
         SpIn.Labels.XVar = Reporting.StringTable.ReadString(193410)
         SpIn.Labels.YVar = Reporting.StringTable.ReadString(567892)
-        SpIn.Labels.T = Reporting.StringTable.ReadString(567922)
+        SpIn.Labels.LabelT = Reporting.StringTable.ReadString(567922)
         SpIn.DataLabelVar = 0
-        SpIn.Labels.X = SpIn.Labels.XVar
-        SpIn.Labels.Y = SpIn.Labels.YVar
-        SpIn.Labels.T1 = ""
-        SpIn.OutMsg = SpIn.Labels.T
-        SpIn.Labels.ApplyDefaults(0, 0, 0)
+        SpIn.Labels.LabelX = SpIn.Labels.XVar
+        SpIn.Labels.LabelY = SpIn.Labels.YVar
+        SpIn.Labels.TextLabel1 = ""
+        SpIn.OutMsg = SpIn.Labels.LabelT
+        SpIn.Labels.LoadVariableInfo(0, 0, 0)
 
         SpIn.PlotSubType = _panelObjects(g).PlotSubType
         SpIn.ShowRadiusPct = _panelObjects(g).ShowRadiusPct

@@ -70,13 +70,13 @@ Partial Public NotInheritable Class GSOnePropSM
 		sp.Overlay = 0
 		sp.Labels.XVar = "Number of Patients"
 		sp.Labels.YVar = "Z Statistic"
-		sp.Labels.T = "Clinical Trial Design and Analysis"
+		sp.Labels.LabelT = "Clinical Trial Design and Analysis"
 		sp.DataLabelVar = 0
-		sp.Labels.X = sp.Labels.XVar
-		sp.Labels.Y = sp.Labels.YVar
-		sp.Labels.T1 = ""
-		sp.OutMsg = sp.Labels.T
-		sp.Labels.SetAxes(0, 0, 0)
+		sp.Labels.LabelX = sp.Labels.XVar
+		sp.Labels.LabelY = sp.Labels.YVar
+		sp.Labels.TextLabel1 = ""
+		sp.OutMsg = sp.Labels.LabelT
+		sp.Labels.LoadVariableInfo(0, 0, 0)
 		Dim plotarray() As LegendStructures.PlotArrayType
 		With _panelObjects(plot1)
 			sp.PlotSubType = .PlotSubType

@@ -75,17 +75,17 @@ Partial Public NotInheritable Class GSOneSurv
 		
 		Plot1.Labels.XVar = "Time"
 		Plot1.Labels.YVar = "+P(MRL) = " & vbNullChar & "-P(MRL) = " & vbNullChar
-		Plot1.Labels.T = "+P(MRL) = " & vbNullChar & "-P(MRL) = " & vbNullChar
+		Plot1.Labels.LabelT = "+P(MRL) = " & vbNullChar & "-P(MRL) = " & vbNullChar
 		Plot1.DataLabelVar = 0
 		
-		Plot1.Labels.X = Plot1.Labels.XVar
-		Plot1.Labels.Y = Plot1.Labels.YVar
-		Plot1.Labels.T1 = ""
+		Plot1.Labels.LabelX = Plot1.Labels.XVar
+		Plot1.Labels.LabelY = Plot1.Labels.YVar
+		Plot1.Labels.TextLabel1 = ""
 		
-		Plot1.OutMsg = Plot1.Labels.T
+		Plot1.OutMsg = Plot1.Labels.LabelT
 		
 		
-		Plot1.Labels.SetUSLabels(0, 0, 0)
+		Plot1.Labels.LoadVariableInfo(0, 0, 0)
 		
 		Plot1.PlotSubType = PanelObjects(GrpSeqIndex).PlotSubType
 		
@@ -273,17 +273,17 @@ Partial Public NotInheritable Class GSOneSurv
 		
 		Plot1.Labels.XVar = "Information"
 		Plot1.Labels.YVar = "+P(MRL) = " & vbNullChar & "-P(MRL) = " & vbNullChar
-		Plot1.Labels.T = "+P(MRL) = " & vbNullChar & "-P(MRL) = " & vbNullChar
+		Plot1.Labels.LabelT = "+P(MRL) = " & vbNullChar & "-P(MRL) = " & vbNullChar
 		Plot1.DataLabelVar = 0
 		
-		Plot1.Labels.X = Plot1.Labels.XVar
-		Plot1.Labels.Y = Plot1.Labels.YVar
-		Plot1.Labels.T1 = ""
+		Plot1.Labels.LabelX = Plot1.Labels.XVar
+		Plot1.Labels.LabelY = Plot1.Labels.YVar
+		Plot1.Labels.TextLabel1 = ""
 		
-		Plot1.OutMsg = Plot1.Labels.T
+		Plot1.OutMsg = Plot1.Labels.LabelT
 		
 		
-		Plot1.Labels.SetUSLabels(0, 0, 0)
+		Plot1.Labels.LoadVariableInfo(0, 0, 0)
 		
 		Plot1.PlotSubType = PanelObjects(GrpSeqIndex).PlotSubType
 		

@@ -52,14 +52,14 @@ Partial Public NotInheritable Class GSOneSurv
 
         P.Labels.XVar = "Z-Score"
         P.Labels.YVar = "Statistical Power"
-        P.Labels.T = "Statistical Power for Group Sequential LogRank Test"
+        P.Labels.LabelT = "Statistical Power for Group Sequential LogRank Test"
         P.DataLabelVar = 0
 
-        P.Labels.X = P.Labels.XVar
-        P.Labels.Y = P.Labels.YVar
-        P.Labels.T1 = ""
-        P.OutMsg = P.Labels.T '03oct10
-        P.Labels.Init(0, 0, 0)
+        P.Labels.LabelX = P.Labels.XVar
+        P.Labels.LabelY = P.Labels.YVar
+        P.Labels.TextLabel1 = ""
+        P.OutMsg = P.Labels.LabelT '03oct10
+        P.Labels.LoadVariableInfo(0, 0, 0)
         P.PlotSubType = PanelObjects(iPlot).PlotSubType
         P.ShowRadiusPct = PanelObjects(iPlot).ShowRadiusPct '20aug10
         P.ShowAlpha = PanelObjects(iPlot).ShowAlpha '20aug10
@@ -207,14 +207,14 @@ Partial Public NotInheritable Class GSOneSurv
 
         P.Labels.XVar = "Time"
         P.Labels.YVar = "Statistical Power"
-        P.Labels.T = "Statistical Power for Group Sequential LogRank Test"  '20jan2004
+        P.Labels.LabelT = "Statistical Power for Group Sequential LogRank Test"  '20jan2004
         P.DataLabelVar = 0 '20jan2004
 
-        P.Labels.X = P.Labels.XVar
-        P.Labels.Y = P.Labels.YVar
-        P.Labels.T1 = ""
-        P.OutMsg = P.Labels.T  '03oct10
-        P.Labels.Init(0, 0, 0)
+        P.Labels.LabelX = P.Labels.XVar
+        P.Labels.LabelY = P.Labels.YVar
+        P.Labels.TextLabel1 = ""
+        P.OutMsg = P.Labels.LabelT  '03oct10
+        P.Labels.LoadVariableInfo(0, 0, 0)
         P.PlotSubType = PanelObjects(iPlot).PlotSubType
         P.ShowRadiusPct = PanelObjects(iPlot).ShowRadiusPct '20aug10
         P.ShowAlpha = PanelObjects(iPlot).ShowAlpha '20aug10

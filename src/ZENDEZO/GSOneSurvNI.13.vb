@@ -56,16 +56,16 @@ Partial Public NotInheritable Class GSOneSurvNI
         spIn.Overlay = 0
         spIn.Labels.XVar = "Look"
         spIn.Labels.YVar = "Z-Value"
-        spIn.Labels.T = "Crossing Boundaries"
+        spIn.Labels.LabelT = "Crossing Boundaries"
 
         spIn.DataLabelVar = 0
 
-        spIn.Labels.X = spIn.Labels.XVar
-        spIn.Labels.Y = spIn.Labels.YVar
-        spIn.Labels.T1 = ""
+        spIn.Labels.LabelX = spIn.Labels.XVar
+        spIn.Labels.LabelY = spIn.Labels.YVar
+        spIn.Labels.TextLabel1 = ""
 
-        spIn.OutMsg = spIn.Labels.T
-        spIn.Labels.SetDefaults(0, 0, 0)
+        spIn.OutMsg = spIn.Labels.LabelT
+        spIn.Labels.LoadVariableInfo(0, 0, 0)
 
         Dim plotArray() As Reporting.LegendStructures.PlotArrayType, look As Integer
         spIn.PlotSubType = _panelObjects(plotIndex).PlotSubType
@@ -231,16 +231,16 @@ Partial Public NotInheritable Class GSOneSurvNI
         spIn.Overlay = 0
         spIn.Labels.XVar = "Cumulative Sample Size"
         spIn.Labels.YVar = "Z-Value"
-        spIn.Labels.T = "Crossing Boundaries"
+        spIn.Labels.LabelT = "Crossing Boundaries"
 
         spIn.DataLabelVar = 0
 
-        spIn.Labels.X = spIn.Labels.XVar
-        spIn.Labels.Y = spIn.Labels.YVar
-        spIn.Labels.T1 = ""
+        spIn.Labels.LabelX = spIn.Labels.XVar
+        spIn.Labels.LabelY = spIn.Labels.YVar
+        spIn.Labels.TextLabel1 = ""
 
-        spIn.OutMsg = spIn.Labels.T
-        spIn.Labels.SetDefaults(0, 0, 0)
+        spIn.OutMsg = spIn.Labels.LabelT
+        spIn.Labels.LoadVariableInfo(0, 0, 0)
 
         Dim plotArray() As Reporting.LegendStructures.PlotArrayType, look As Integer
         spIn.PlotSubType = _panelObjects(plotIndex).PlotSubType

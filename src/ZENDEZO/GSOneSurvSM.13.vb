@@ -67,13 +67,13 @@ Partial Public NotInheritable Class GSOneSurvSM
       FParms.Overlay = 0
       FParms.Labels.XVar = StringTable.ReadString(193426)
       FParms.Labels.YVar = StringTable.ReadString(567892)
-      FParms.Labels.T = StringTable.ReadString(567922)
+      FParms.Labels.LabelT = StringTable.ReadString(567922)
       FParms.DataLabelVar = 0
-      FParms.Labels.X = FParms.Labels.XVar
-      FParms.Labels.Y = FParms.Labels.YVar
-      FParms.Labels.T1 = ""
-      FParms.OutMsg = FParms.Labels.T
-      FParms.Labels.ResetLabels(0, 0, 0)
+      FParms.Labels.LabelX = FParms.Labels.XVar
+      FParms.Labels.LabelY = FParms.Labels.YVar
+      FParms.Labels.TextLabel1 = ""
+      FParms.OutMsg = FParms.Labels.LabelT
+      FParms.Labels.LoadVariableInfo(0, 0, 0)
       Dim WWPlot() As LegendStructures.PlotArrayType
 
       Dim I As Integer
@@ -246,13 +246,13 @@ Partial Public NotInheritable Class GSOneSurvSM
       FParms.Overlay = 0
       FParms.Labels.XVar = StringTable.ReadString(568136)
       FParms.Labels.YVar = StringTable.ReadString(567892)
-      FParms.Labels.T = StringTable.ReadString(567922)
+      FParms.Labels.LabelT = StringTable.ReadString(567922)
       FParms.DataLabelVar = 0
-      FParms.Labels.X = FParms.Labels.XVar
-      FParms.Labels.Y = FParms.Labels.YVar
-      FParms.Labels.T1 = ""
-      FParms.OutMsg = FParms.Labels.T
-      FParms.Labels.ResetLabels(0, 0, 0)
+      FParms.Labels.LabelX = FParms.Labels.XVar
+      FParms.Labels.LabelY = FParms.Labels.YVar
+      FParms.Labels.TextLabel1 = ""
+      FParms.OutMsg = FParms.Labels.LabelT
+      FParms.Labels.LoadVariableInfo(0, 0, 0)
       Dim WWPlot() As LegendStructures.PlotArrayType
       Dim I As Integer
 

@@ -58,13 +58,13 @@ Partial Public NotInheritable Class GSOneSurvSM
         plotParms.Overlay = 0
         plotParms.Labels.XVar = Reporting.StringTable.ReadString(193437)
         plotParms.Labels.YVar = Reporting.StringTable.ReadString(567892)
-        plotParms.Labels.T = Reporting.StringTable.ReadString(567922)
+        plotParms.Labels.LabelT = Reporting.StringTable.ReadString(567922)
         plotParms.DataLabelVar = 0
-        plotParms.Labels.X = plotParms.Labels.XVar
-        plotParms.Labels.Y = plotParms.Labels.YVar
-        plotParms.Labels.T1 = ""
-        plotParms.OutMsg = plotParms.Labels.T
-        plotParms.Labels.SetPrintedNames(0, 0, 0)
+        plotParms.Labels.LabelX = plotParms.Labels.XVar
+        plotParms.Labels.LabelY = plotParms.Labels.YVar
+        plotParms.Labels.TextLabel1 = ""
+        plotParms.OutMsg = plotParms.Labels.LabelT
+        plotParms.Labels.LoadVariableInfo(0, 0, 0)
         Dim plotData() As Reporting.LegendStructures.PlotArrayType
         With _panelObjects(plotObjIndex)
             plotParms.PlotSubType = .PlotSubType
@@ -235,13 +235,13 @@ Partial Public NotInheritable Class GSOneSurvSM
         plotParms.Overlay = 0
         plotParms.Labels.XVar = Reporting.StringTable.ReadString(193483)
         plotParms.Labels.YVar = Reporting.StringTable.ReadString(567892)
-        plotParms.Labels.T = Reporting.StringTable.ReadString(567922)
+        plotParms.Labels.LabelT = Reporting.StringTable.ReadString(567922)
         plotParms.DataLabelVar = 0
-        plotParms.Labels.X = plotParms.Labels.XVar
-        plotParms.Labels.Y = plotParms.Labels.YVar
-        plotParms.Labels.T1 = ""
-        plotParms.OutMsg = plotParms.Labels.T
-        plotParms.Labels.SetPrintedNames(0, 0, 0)
+        plotParms.Labels.LabelX = plotParms.Labels.XVar
+        plotParms.Labels.LabelY = plotParms.Labels.YVar
+        plotParms.Labels.TextLabel1 = ""
+        plotParms.OutMsg = plotParms.Labels.LabelT
+        plotParms.Labels.LoadVariableInfo(0, 0, 0)
         Dim plotData() As Reporting.LegendStructures.PlotArrayType
         With _panelObjects(plotObjIndex)
             plotParms.PlotSubType = .PlotSubType

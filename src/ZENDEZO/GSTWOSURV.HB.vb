@@ -62,13 +62,13 @@ Partial Public NotInheritable Class GSTwoSurv
 
         Vin.Labels.XVar = StringTable.ReadString(568136)
         Vin.Labels.YVar = StringTable.ReadString(567892)
-        Vin.Labels.T = StringTable.ReadString(567922)
+        Vin.Labels.LabelT = StringTable.ReadString(567922)
         Vin.DataLabelVar = 0
-		Vin.Labels.X = Vin.Labels.XVar
-		Vin.Labels.Y = Vin.Labels.YVar
-        Vin.Labels.T1 = ""
-		Vin.OutMsg = Vin.Labels.T
-		Vin.Labels.SetDefaults(0, 0, 0)
+		Vin.Labels.LabelX = Vin.Labels.XVar
+		Vin.Labels.LabelY = Vin.Labels.YVar
+        Vin.Labels.TextLabel1 = ""
+		Vin.OutMsg = Vin.Labels.LabelT
+		Vin.Labels.LoadVariableInfo(0, 0, 0)
 		Dim Plots() As PlotArrayType
 		Dim I As Integer
         Vin.PlotSubType = PanelObjects(NumDataPlots).PlotSubType
@@ -219,13 +219,13 @@ Partial Public NotInheritable Class GSTwoSurv
 
         Vin.Labels.XVar = StringTable.ReadString(193437)
         Vin.Labels.YVar = StringTable.ReadString(567892)
-        Vin.Labels.T = StringTable.ReadString(567922)
+        Vin.Labels.LabelT = StringTable.ReadString(567922)
         Vin.DataLabelVar = 0
-		Vin.Labels.X = Vin.Labels.XVar
-		Vin.Labels.Y = Vin.Labels.YVar
-        Vin.Labels.T1 = ""
-		Vin.OutMsg = Vin.Labels.T
-		Vin.Labels.SetDefaults(0, 0, 0)
+		Vin.Labels.LabelX = Vin.Labels.XVar
+		Vin.Labels.LabelY = Vin.Labels.YVar
+        Vin.Labels.TextLabel1 = ""
+		Vin.OutMsg = Vin.Labels.LabelT
+		Vin.Labels.LoadVariableInfo(0, 0, 0)
 		Dim Plots() As PlotArrayType
 		Dim I As Integer
         Vin.PlotSubType = PanelObjects(NumDataPlots).PlotSubType

@@ -48,13 +48,13 @@ Partial Public NotInheritable Class GSTwoMeans
 		parms.Overlay = OverLayType.None
 		parms.Labels.XVar = ReadString(193426)
 		parms.Labels.YVar = ReadString(567892)
-		parms.Labels.T = ReadString(567922)
+		parms.Labels.LabelT = ReadString(567922)
 		parms.DataLabelVar = SpDataLabel.None
-		parms.Labels.X = parms.Labels.XVar
-		parms.Labels.Y = parms.Labels.YVar
-		parms.Labels.T1 = ""
-		parms.OutMsg = parms.Labels.T
-		parms.Labels.InitializeArrays(0, 0, 0)
+		parms.Labels.LabelX = parms.Labels.XVar
+		parms.Labels.LabelY = parms.Labels.YVar
+		parms.Labels.TextLabel1 = ""
+		parms.OutMsg = parms.Labels.LabelT
+		parms.Labels.LoadVariableInfo(0, 0, 0)
 		With _panelObjects(plotIndex)
 			parms.PlotSubType = .PlotSubType
 			parms.ShowRadiusPct = .ShowRadiusPct
@@ -194,13 +194,13 @@ Partial Public NotInheritable Class GSTwoMeans
 		parms.Overlay = OverLayType.None
 		parms.Labels.XVar = ReadString(568136)
 		parms.Labels.YVar = ReadString(567892)
-		parms.Labels.T = ReadString(567922)
+		parms.Labels.LabelT = ReadString(567922)
 		parms.DataLabelVar = SpDataLabel.None
-		parms.Labels.X = parms.Labels.XVar
-		parms.Labels.Y = parms.Labels.YVar
-		parms.Labels.T1 = ""
-		parms.OutMsg = parms.Labels.T
-		parms.Labels.InitializeArrays(0, 0, 0)
+		parms.Labels.LabelX = parms.Labels.XVar
+		parms.Labels.LabelY = parms.Labels.YVar
+		parms.Labels.TextLabel1 = ""
+		parms.OutMsg = parms.Labels.LabelT
+		parms.Labels.LoadVariableInfo(0, 0, 0)
 		With _panelObjects(plotIndex)
 			parms.PlotSubType = .PlotSubType
 			parms.ShowRadiusPct = .ShowRadiusPct

@@ -81,15 +81,15 @@ Partial Public NotInheritable Class GSTwoMeans
 
         PlotParms.Labels.XVar = "Look"
         PlotParms.Labels.YVar = "Z-Value"
-        PlotParms.Labels.T = "Z-Value by Look"
+        PlotParms.Labels.LabelT = "Z-Value by Look"
         PlotParms.DataLabelVar = 0
 
-        PlotParms.Labels.X = PlotParms.Labels.XVar
-        PlotParms.Labels.Y = PlotParms.Labels.YVar
-        PlotParms.Labels.T1 = "" 'No subtitle
-        PlotParms.OutMsg = PlotParms.Labels.T
+        PlotParms.Labels.LabelX = PlotParms.Labels.XVar
+        PlotParms.Labels.LabelY = PlotParms.Labels.YVar
+        PlotParms.Labels.TextLabel1 = "" 'No subtitle
+        PlotParms.OutMsg = PlotParms.Labels.LabelT
 
-        PlotParms.Labels.SetupPlotLabels(0, 0, 0)
+        PlotParms.Labels.LoadVariableInfo(0, 0, 0)
 
         PlotParms.PlotSubType = _panelObjects(ID).PlotSubType
         PlotParms.ShowRadiusPct = _panelObjects(ID).ShowRadiusPct

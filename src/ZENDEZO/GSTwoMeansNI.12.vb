@@ -47,13 +47,13 @@ Partial Public NotInheritable Class GSTwoMeansNI
         parms.Overlay = 0
         parms.Labels.XVar = "Look Number"
         parms.Labels.YVar = "Z Value"
-        parms.Labels.T = "Group Sequential Design Plot."
+        parms.Labels.LabelT = "Group Sequential Design Plot."
         parms.DataLabelVar = 0
-        parms.Labels.X = parms.Labels.XVar
-        parms.Labels.Y = parms.Labels.YVar
-        parms.Labels.T1 = ""
-        parms.OutMsg = parms.Labels.T
-        parms.Labels.SetNumberFormat(0, 0, 0)
+        parms.Labels.LabelX = parms.Labels.XVar
+        parms.Labels.LabelY = parms.Labels.YVar
+        parms.Labels.TextLabel1 = ""
+        parms.OutMsg = parms.Labels.LabelT
+        parms.Labels.LoadVariableInfo(0, 0, 0)
         Dim plotData() As Reporting.LegendStructures.PlotArrayType, look As Integer
         With _panelObjects(plotIndex)
             parms.PlotSubType = .PlotSubType
@@ -198,13 +198,13 @@ Partial Public NotInheritable Class GSTwoMeansNI
         parms.Overlay = 0
         parms.Labels.XVar = "Estimated Sample Size"
         parms.Labels.YVar = "Z Value"
-        parms.Labels.T = "Group Sequential Design Plot."
+        parms.Labels.LabelT = "Group Sequential Design Plot."
         parms.DataLabelVar = 0
-        parms.Labels.X = parms.Labels.XVar
-        parms.Labels.Y = parms.Labels.YVar
-        parms.Labels.T1 = ""
-        parms.OutMsg = parms.Labels.T
-        parms.Labels.SetNumberFormat(0, 0, 0)
+        parms.Labels.LabelX = parms.Labels.XVar
+        parms.Labels.LabelY = parms.Labels.YVar
+        parms.Labels.TextLabel1 = ""
+        parms.OutMsg = parms.Labels.LabelT
+        parms.Labels.LoadVariableInfo(0, 0, 0)
         Dim plotData() As Reporting.LegendStructures.PlotArrayType, look As Integer
         With _panelObjects(plotIndex)
             parms.PlotSubType = .PlotSubType

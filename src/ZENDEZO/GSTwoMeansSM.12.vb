@@ -69,13 +69,13 @@ Partial Public NotInheritable Class GSTwoMeansSM
 
         SPIn.Labels.XVar = Reporting.StringTable.ReadString(193426)
         SPIn.Labels.YVar = Reporting.StringTable.ReadString(567892)
-        SPIn.Labels.T = Reporting.StringTable.ReadString(567922)             'Title
+        SPIn.Labels.LabelT = Reporting.StringTable.ReadString(567922)             'Title
         SPIn.DataLabelVar = 0
-        SPIn.Labels.X = SPIn.Labels.XVar
-        SPIn.Labels.Y = SPIn.Labels.YVar
-        SPIn.Labels.T1 = ""
-        SPIn.OutMsg = SPIn.Labels.T
-        SPIn.Labels.Size(0, 0, 0)
+        SPIn.Labels.LabelX = SPIn.Labels.XVar
+        SPIn.Labels.LabelY = SPIn.Labels.YVar
+        SPIn.Labels.TextLabel1 = ""
+        SPIn.OutMsg = SPIn.Labels.LabelT
+        SPIn.Labels.LoadVariableInfo(0, 0, 0)
         Dim PlotArray() As Reporting.LegendStructures.PlotArrayType
         Dim L As Integer
         With _panelObjects(Fut)
@@ -245,13 +245,13 @@ Partial Public NotInheritable Class GSTwoMeansSM
 
         SPIn.Labels.XVar = Reporting.StringTable.ReadString(568136)
         SPIn.Labels.YVar = Reporting.StringTable.ReadString(567892)
-        SPIn.Labels.T = Reporting.StringTable.ReadString(567922)               'Title
+        SPIn.Labels.LabelT = Reporting.StringTable.ReadString(567922)               'Title
         SPIn.DataLabelVar = 0
-        SPIn.Labels.X = SPIn.Labels.XVar
-        SPIn.Labels.Y = SPIn.Labels.YVar
-        SPIn.Labels.T1 = ""
-        SPIn.OutMsg = SPIn.Labels.T
-        SPIn.Labels.Size(0, 0, 0)
+        SPIn.Labels.LabelX = SPIn.Labels.XVar
+        SPIn.Labels.LabelY = SPIn.Labels.YVar
+        SPIn.Labels.TextLabel1 = ""
+        SPIn.OutMsg = SPIn.Labels.LabelT
+        SPIn.Labels.LoadVariableInfo(0, 0, 0)
         Dim PlotArray() As Reporting.LegendStructures.PlotArrayType
         Dim L As Integer
         With _panelObjects(Fut)

@@ -74,13 +74,13 @@ Partial Public NotInheritable Class GSTwoMeansSM
         SpInP.Overlay = 0       'For SENSSAS0.frm
         SpInP.Labels.XVar = StringTable.ReadString(193437)   'For SENSSAS0.FRM
         SpInP.Labels.YVar = StringTable.ReadString(567892)  'For SENSSAS0.FRM
-        SpInP.Labels.T = StringTable.ReadString(567922)   'For SENSSAS0.FRM
+        SpInP.Labels.LabelT = StringTable.ReadString(567922)   'For SENSSAS0.FRM
         SpInP.DataLabelVar = 0    'For SENSSAS0.FRM
-        SpInP.Labels.X = SpInP.Labels.XVar
-        SpInP.Labels.Y = SpInP.Labels.YVar
-        SpInP.Labels.T1 = ""
-        SpInP.OutMsg = SpInP.Labels.T
-        SpInP.Labels.InitReportLabels(0, 0, 0)
+        SpInP.Labels.LabelX = SpInP.Labels.XVar
+        SpInP.Labels.LabelY = SpInP.Labels.YVar
+        SpInP.Labels.TextLabel1 = ""
+        SpInP.OutMsg = SpInP.Labels.LabelT
+        SpInP.Labels.LoadVariableInfo(0, 0, 0)
         With _panelObjects(tGroupSeq)
             SpInP.PlotSubType = .PlotSubType
             SpInP.ShowRadiusPct = .ShowRadiusPct

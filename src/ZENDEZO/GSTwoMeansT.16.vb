@@ -79,16 +79,16 @@ Partial Public NotInheritable Class GSTwoMeansT
 		InParms.Overlay = 0
 		InParms.Labels.XVar = "Sample Size"
 		InParms.Labels.YVar = "Z-Value"
-		InParms.Labels.T = "Z Test"
+		InParms.Labels.LabelT = "Z Test"
 
 		InParms.DataLabelVar = 0
-		InParms.Labels.X = InParms.Labels.XVar
-		InParms.Labels.Y = InParms.Labels.YVar
-		InParms.Labels.T1 = ""
-		InParms.OutMsg = InParms.Labels.T
+		InParms.Labels.LabelX = InParms.Labels.XVar
+		InParms.Labels.LabelY = InParms.Labels.YVar
+		InParms.Labels.TextLabel1 = ""
+		InParms.OutMsg = InParms.Labels.LabelT
 
 
-		InParms.Labels.XNumDigits(0, 0, 0)
+		InParms.Labels.LoadVariableInfo(0, 0, 0)
 
 		With _panelObjects(PlotIndex)
 			InParms.PlotSubType = .PlotSubType
@@ -275,16 +275,16 @@ Partial Public NotInheritable Class GSTwoMeansT
 		InParms.Overlay = 0
 		InParms.Labels.XVar = "Information"
 		InParms.Labels.YVar = "Z-Value"
-		InParms.Labels.T = "Z Test"
+		InParms.Labels.LabelT = "Z Test"
 
 		InParms.DataLabelVar = 0
-		InParms.Labels.X = InParms.Labels.XVar
-		InParms.Labels.Y = InParms.Labels.YVar
-		InParms.Labels.T1 = ""
-		InParms.OutMsg = InParms.Labels.T
+		InParms.Labels.LabelX = InParms.Labels.XVar
+		InParms.Labels.LabelY = InParms.Labels.YVar
+		InParms.Labels.TextLabel1 = ""
+		InParms.OutMsg = InParms.Labels.LabelT
 
 
-		InParms.Labels.XNumDigits(0, 0, 0)
+		InParms.Labels.LoadVariableInfo(0, 0, 0)
 
 		With _panelObjects(PlotIndex)
 			InParms.PlotSubType = .PlotSubType

@@ -68,14 +68,14 @@ Partial Public NotInheritable Class GSTwoMeansTNI
 
       SPin.Labels.XVar = StringTable.ReadString(568136)
       SPin.Labels.YVar = StringTable.ReadString(567907)
-      SPin.Labels.T = StringTable.ReadString(567922)
+      SPin.Labels.LabelT = StringTable.ReadString(567922)
       SPin.DataLabelVar = 0
 
-      SPin.Labels.X = SPin.Labels.XVar
-      SPin.Labels.Y = SPin.Labels.YVar
-      SPin.Labels.T1 = ""
-      SPin.OutMsg = SPin.Labels.T
-      Call SPin.Labels.Verify(0, 0, 0)
+      SPin.Labels.LabelX = SPin.Labels.XVar
+      SPin.Labels.LabelY = SPin.Labels.YVar
+      SPin.Labels.TextLabel1 = ""
+      SPin.OutMsg = SPin.Labels.LabelT
+      Call SPin.Labels.LoadVariableInfo(0, 0, 0)
 
       SPin.PlotSubType = _panelObjects(BgnPlot).PlotSubType
       SPin.ShowRadiusPct = _panelObjects(BgnPlot).ShowRadiusPct
@@ -266,14 +266,14 @@ Partial Public NotInheritable Class GSTwoMeansTNI
 
       SPin.Labels.XVar = StringTable.ReadString(193437)
       SPin.Labels.YVar = StringTable.ReadString(567907)
-      SPin.Labels.T = StringTable.ReadString(567922)
+      SPin.Labels.LabelT = StringTable.ReadString(567922)
       SPin.DataLabelVar = 0
 
-      SPin.Labels.X = SPin.Labels.XVar
-      SPin.Labels.Y = SPin.Labels.YVar
-      SPin.Labels.T1 = ""
-      SPin.OutMsg = SPin.Labels.T
-      Call SPin.Labels.Verify(0, 0, 0)
+      SPin.Labels.LabelX = SPin.Labels.XVar
+      SPin.Labels.LabelY = SPin.Labels.YVar
+      SPin.Labels.TextLabel1 = ""
+      SPin.OutMsg = SPin.Labels.LabelT
+      Call SPin.Labels.LoadVariableInfo(0, 0, 0)
 
       SPin.PlotSubType = _panelObjects(BgnPlot).PlotSubType
       SPin.ShowRadiusPct = _panelObjects(BgnPlot).ShowRadiusPct

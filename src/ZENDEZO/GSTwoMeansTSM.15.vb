@@ -78,14 +78,14 @@ Partial Public NotInheritable Class GSTwoMeansTSM
         .Overlay = 0
         .Labels.XVar = "Actual Sample Size in Stages 1 to k"
         .Labels.YVar = "Z-Value"
-        .Labels.T = "Group Sequential Trial Evidence Plot"
+        .Labels.LabelT = "Group Sequential Trial Evidence Plot"
         .DataLabelVar = 0
 
-        .Labels.X = .Labels.XVar
-        .Labels.Y = .Labels.YVar
-        .Labels.T1 = ""
-        .OutMsg = .Labels.T
-        .Labels.SetLabelFontSize(0, 0, 0)
+        .Labels.LabelX = .Labels.XVar
+        .Labels.LabelY = .Labels.YVar
+        .Labels.TextLabel1 = ""
+        .OutMsg = .Labels.LabelT
+        .Labels.LoadVariableInfo(0, 0, 0)
 
         .PlotSubType = PanelObjects(PanelIndex).PlotSubType
         .ShowRadiusPct = PanelObjects(PanelIndex).ShowRadiusPct
@@ -269,14 +269,14 @@ Partial Public NotInheritable Class GSTwoMeansTSM
         .Overlay = 0
         .Labels.XVar = "Information Time in Stages 1 to k"
         .Labels.YVar = "Z-Value"
-        .Labels.T = "Group Sequential Trial Evidence Plot"
+        .Labels.LabelT = "Group Sequential Trial Evidence Plot"
         .DataLabelVar = 0
 
-        .Labels.X = .Labels.XVar
-        .Labels.Y = .Labels.YVar
-        .Labels.T1 = ""
-        .OutMsg = .Labels.T
-        .Labels.SetLabelFontSize(0, 0, 0)
+        .Labels.LabelX = .Labels.XVar
+        .Labels.LabelY = .Labels.YVar
+        .Labels.TextLabel1 = ""
+        .OutMsg = .Labels.LabelT
+        .Labels.LoadVariableInfo(0, 0, 0)
 
         .PlotSubType = PanelObjects(PanelIndex).PlotSubType
         .ShowRadiusPct = PanelObjects(PanelIndex).ShowRadiusPct

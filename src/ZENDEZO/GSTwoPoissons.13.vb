@@ -68,13 +68,13 @@ Partial Public NotInheritable Class GSTwoPoissons
 
 		SPArrayOutParms.Labels.XVar = StringTable.ReadString(193437)
 		SPArrayOutParms.Labels.YVar = StringTable.ReadString(567892)
-		SPArrayOutParms.Labels.T = StringTable.ReadString(567922)
+		SPArrayOutParms.Labels.LabelT = StringTable.ReadString(567922)
 		SPArrayOutParms.DataLabelVar = 0
-		SPArrayOutParms.Labels.X = SPArrayOutParms.Labels.XVar
-		SPArrayOutParms.Labels.Y = SPArrayOutParms.Labels.YVar
-		SPArrayOutParms.Labels.T1 = ""
-		SPArrayOutParms.OutMsg = SPArrayOutParms.Labels.T
-		SPArrayOutParms.Labels.SetLabFlagSP(0, 0, 0)
+		SPArrayOutParms.Labels.LabelX = SPArrayOutParms.Labels.XVar
+		SPArrayOutParms.Labels.LabelY = SPArrayOutParms.Labels.YVar
+		SPArrayOutParms.Labels.TextLabel1 = ""
+		SPArrayOutParms.OutMsg = SPArrayOutParms.Labels.LabelT
+		SPArrayOutParms.Labels.LoadVariableInfo(0, 0, 0)
 
 		With _panelObjects(FP)
 			SPArrayOutParms.PlotSubType = .PlotSubType

@@ -40,12 +40,12 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 		XYParms.Overlay = 0
 		XYParms.Labels.XVar = Reporting.StringTable.ReadString(193426)
 		XYParms.Labels.YVar = Reporting.StringTable.ReadString(567892)
-		XYParms.Labels.T = Reporting.StringTable.ReadString(567922)
+		XYParms.Labels.LabelT = Reporting.StringTable.ReadString(567922)
 		XYParms.DataLabelVar = 0
-		XYParms.Labels.X = XYParms.Labels.XVar
-		XYParms.Labels.Y = XYParms.Labels.YVar
-		XYParms.Labels.T1 = "" : XYParms.OutMsg = XYParms.Labels.T
-		XYParms.Labels.Clear(0, 0, 0)
+		XYParms.Labels.LabelX = XYParms.Labels.XVar
+		XYParms.Labels.LabelY = XYParms.Labels.YVar
+		XYParms.Labels.TextLabel1 = "" : XYParms.OutMsg = XYParms.Labels.LabelT
+		XYParms.Labels.LoadVariableInfo(0, 0, 0)
 
 		Dim PlotArray() As Reporting.LegendStructures.PlotArrayType, k As Integer
 		With PanelObjects(Plot1)
@@ -142,12 +142,12 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 		XYParms.Overlay = 0
 		XYParms.Labels.XVar = Reporting.StringTable.ReadString(568136)
 		XYParms.Labels.YVar = Reporting.StringTable.ReadString(567892)
-		XYParms.Labels.T = Reporting.StringTable.ReadString(567922)
+		XYParms.Labels.LabelT = Reporting.StringTable.ReadString(567922)
 		XYParms.DataLabelVar = 0
-		XYParms.Labels.X = XYParms.Labels.XVar
-		XYParms.Labels.Y = XYParms.Labels.YVar
-		XYParms.Labels.T1 = "" : XYParms.OutMsg = XYParms.Labels.T
-		XYParms.Labels.Clear(0, 0, 0)
+		XYParms.Labels.LabelX = XYParms.Labels.XVar
+		XYParms.Labels.LabelY = XYParms.Labels.YVar
+		XYParms.Labels.TextLabel1 = "" : XYParms.OutMsg = XYParms.Labels.LabelT
+		XYParms.Labels.LoadVariableInfo(0, 0, 0)
 
 		Dim PlotArray() As Reporting.LegendStructures.PlotArrayType, k As Integer
 		With PanelObjects(Plot1)

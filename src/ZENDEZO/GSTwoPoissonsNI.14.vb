@@ -106,19 +106,19 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 
         GS.Labels.YVar = "Z"
 
-        GS.Labels.T = "Sequential Analysis"
+        GS.Labels.LabelT = "Sequential Analysis"
 
         GS.DataLabelVar = 0
 
-        GS.Labels.X = GS.Labels.XVar
+        GS.Labels.LabelX = GS.Labels.XVar
 
-        GS.Labels.Y = GS.Labels.YVar
-        GS.Labels.T1 = ""
+        GS.Labels.LabelY = GS.Labels.YVar
+        GS.Labels.TextLabel1 = ""
 
 
-        GS.OutMsg = GS.Labels.T
+        GS.OutMsg = GS.Labels.LabelT
 
-        GS.Labels.SetFontsDefault(0, 0, 0)
+        GS.Labels.LoadVariableInfo(0, 0, 0)
 
         With GS 'PlotType
 

@@ -75,15 +75,15 @@ Partial Public NotInheritable Class GSTwoPoissonsSM
         'Specify XY, and other labels.
         Spin.Labels.XVar = StringTable.ReadString(193426)
         Spin.Labels.YVar = StringTable.ReadString(567892)
-        Spin.Labels.T = StringTable.ReadString(567922)
+        Spin.Labels.LabelT = StringTable.ReadString(567922)
         Spin.DataLabelVar = 0
-        Spin.Labels.X = Spin.Labels.XVar
-        Spin.Labels.Y = Spin.Labels.YVar
-        Spin.Labels.T1 = ""
-        Spin.OutMsg = Spin.Labels.T
+        Spin.Labels.LabelX = Spin.Labels.XVar
+        Spin.Labels.LabelY = Spin.Labels.YVar
+        Spin.Labels.TextLabel1 = ""
+        Spin.OutMsg = Spin.Labels.LabelT
         ' This runs after every label above is set, since it fills only the strings still left
         ' empty.
-        Spin.Labels.AssignDefaultValuesToAllStringsNotAlreadyFilled(0, 0, 0)
+        Spin.Labels.LoadVariableInfo(0, 0, 0)
 
         ' Sized 0 to MaxLook so rows match look numbers. Row 0 stays unused.
         Dim PlotArray(MaxLook) As LegendStructures.PlotArrayType
@@ -252,13 +252,13 @@ Partial Public NotInheritable Class GSTwoPoissonsSM
         'Specify XY, and other labels.
         Spin.Labels.XVar = StringTable.ReadString(568136)
         Spin.Labels.YVar = StringTable.ReadString(567892)
-        Spin.Labels.T = StringTable.ReadString(567922)
+        Spin.Labels.LabelT = StringTable.ReadString(567922)
         Spin.DataLabelVar = 0
-        Spin.Labels.X = Spin.Labels.XVar
-        Spin.Labels.Y = Spin.Labels.YVar
-        Spin.Labels.T1 = ""
-        Spin.OutMsg = Spin.Labels.T
-        Spin.Labels.AssignDefaultValuesToAllStringsNotAlreadyFilled(0, 0, 0)
+        Spin.Labels.LabelX = Spin.Labels.XVar
+        Spin.Labels.LabelY = Spin.Labels.YVar
+        Spin.Labels.TextLabel1 = ""
+        Spin.OutMsg = Spin.Labels.LabelT
+        Spin.Labels.LoadVariableInfo(0, 0, 0)
 
         Dim PlotArray(MaxLook) As LegendStructures.PlotArrayType
         Dim Look As Integer

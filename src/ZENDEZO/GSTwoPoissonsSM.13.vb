@@ -67,13 +67,13 @@ Namespace ZENDEZO
                 .Labels.XVar = Reporting.StringTable.ReadString(193437)
 
                 .Labels.YVar = Reporting.StringTable.ReadString(567892)
-                .Labels.T = Reporting.StringTable.ReadString(567922)
+                .Labels.LabelT = Reporting.StringTable.ReadString(567922)
                 .DataLabelVar = 0
-                .Labels.X = .Labels.XVar
-                .Labels.Y = .Labels.YVar
-                .Labels.T1 = ""
-                .OutMsg = .Labels.T
-                .Labels.SetLegLabelAndPos(0, 0, 0)
+                .Labels.LabelX = .Labels.XVar
+                .Labels.LabelY = .Labels.YVar
+                .Labels.TextLabel1 = ""
+                .OutMsg = .Labels.LabelT
+                .Labels.LoadVariableInfo(0, 0, 0)
 
                 .PlotSubType = PanelObjects(I).PlotSubType
 

@@ -74,13 +74,13 @@ Namespace ZENDEZO
                 .Overlay = 0       'Don't Overlay
                 .Labels.XVar = "Look"            'X axis label
                 .Labels.YVar = "Test Statistic" 'used as a variable identifier
-                .Labels.T = "Product Limit Method"
+                .Labels.LabelT = "Product Limit Method"
                 .DataLabelVar = 0   'Turn Off Variable and Graph Label Display
-                .Labels.X = .Labels.XVar     'Set X axis label
-                .Labels.Y = .Labels.YVar  'Set Y axis label
-                .Labels.T1 = ""     'Default No Footnote
-                .OutMsg = .Labels.T         'Return Label
-                .Labels.EmptyString(0, 0, 0)
+                .Labels.LabelX = .Labels.XVar     'Set X axis label
+                .Labels.LabelY = .Labels.YVar  'Set Y axis label
+                .Labels.TextLabel1 = ""     'Default No Footnote
+                .OutMsg = .Labels.LabelT         'Return Label
+                .Labels.LoadVariableInfo(0, 0, 0)
                 With _panelObjects(PlotPtr)               'Panel Object
                     SpInParms.PlotSubType = .PlotSubType
                     SpInParms.ShowRadiusPct = .ShowRadiusPct
@@ -267,13 +267,13 @@ Namespace ZENDEZO
                 .Overlay = 0      'Don't Overlay
                 .Labels.XVar = "Samples" 'X axis label
                 .Labels.YVar = "Test Statistic" 'used as a variable identifier
-                .Labels.T = "Product Limit Method"
+                .Labels.LabelT = "Product Limit Method"
                 .DataLabelVar = 0 'Turn Off Variable and Graph Label Display
-                .Labels.X = .Labels.XVar 'Set X axis label
-                .Labels.Y = .Labels.YVar  'Set Y axis label
-                .Labels.T1 = "" 'Default No Footnote
-                .OutMsg = .Labels.T  'Return Label
-                .Labels.EmptyString(0, 0, 0)
+                .Labels.LabelX = .Labels.XVar 'Set X axis label
+                .Labels.LabelY = .Labels.YVar  'Set Y axis label
+                .Labels.TextLabel1 = "" 'Default No Footnote
+                .OutMsg = .Labels.LabelT  'Return Label
+                .Labels.LoadVariableInfo(0, 0, 0)
                 With _panelObjects(PlotPtr)               'Panel Object
                     SpInParms.PlotSubType = .PlotSubType
                     SpInParms.ShowRadiusPct = .ShowRadiusPct

@@ -70,13 +70,13 @@ Partial Public NotInheritable Class GSTwoProps
 		SeqPlotInput.Overlay = 0
 		SeqPlotInput.Labels.XVar = "Look Number"
 		SeqPlotInput.Labels.YVar = "Z Critical Values"
-		SeqPlotInput.Labels.T = StringTable.ReadString(567922)
+		SeqPlotInput.Labels.LabelT = StringTable.ReadString(567922)
 		SeqPlotInput.DataLabelVar = 0
-		SeqPlotInput.Labels.X = SeqPlotInput.Labels.XVar
-		SeqPlotInput.Labels.Y = SeqPlotInput.Labels.YVar
-		SeqPlotInput.Labels.T1 = ""
-		SeqPlotInput.OutMsg = SeqPlotInput.Labels.T
-		SeqPlotInput.Labels.SetLabels(0, 0, 0)
+		SeqPlotInput.Labels.LabelX = SeqPlotInput.Labels.XVar
+		SeqPlotInput.Labels.LabelY = SeqPlotInput.Labels.YVar
+		SeqPlotInput.Labels.TextLabel1 = ""
+		SeqPlotInput.OutMsg = SeqPlotInput.Labels.LabelT
+		SeqPlotInput.Labels.LoadVariableInfo(0, 0, 0)
 		
 		'GS specific
         SeqPlotInput.PlotSubType = _panelObjects(PlotNumP).PlotSubType
@@ -243,13 +243,13 @@ Partial Public NotInheritable Class GSTwoProps
 		SeqPlotInput.Overlay = 0
 		SeqPlotInput.Labels.XVar = "Overall Information"
 		SeqPlotInput.Labels.YVar = "Z Critical Values"
-		SeqPlotInput.Labels.T = StringTable.ReadString(567922)
+		SeqPlotInput.Labels.LabelT = StringTable.ReadString(567922)
 		SeqPlotInput.DataLabelVar = 0
-		SeqPlotInput.Labels.X = SeqPlotInput.Labels.XVar
-		SeqPlotInput.Labels.Y = SeqPlotInput.Labels.YVar
-		SeqPlotInput.Labels.T1 = ""
-		SeqPlotInput.OutMsg = SeqPlotInput.Labels.T
-		SeqPlotInput.Labels.SetLabels(0, 0, 0)
+		SeqPlotInput.Labels.LabelX = SeqPlotInput.Labels.XVar
+		SeqPlotInput.Labels.LabelY = SeqPlotInput.Labels.YVar
+		SeqPlotInput.Labels.TextLabel1 = ""
+		SeqPlotInput.OutMsg = SeqPlotInput.Labels.LabelT
+		SeqPlotInput.Labels.LoadVariableInfo(0, 0, 0)
 		
 		'GS specific
         SeqPlotInput.PlotSubType = _panelObjects(PlotNumP).PlotSubType

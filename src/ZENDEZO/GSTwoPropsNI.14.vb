@@ -75,14 +75,14 @@ Partial Public NotInheritable Class GSTwoPropsNI
          .Overlay = 0
          .Labels.XVar = "Sample Size Compared to Look Number"
          .Labels.YVar = "Boundary Value"
-         .Labels.T = "Versus"
+         .Labels.LabelT = "Versus"
          .DataLabelVar = 0
-         .Labels.X = .Labels.XVar
-         .Labels.Y = .Labels.YVar
-         .Labels.T1 = ""
-         .OutMsg = .Labels.T
+         .Labels.LabelX = .Labels.XVar
+         .Labels.LabelY = .Labels.YVar
+         .Labels.TextLabel1 = ""
+         .OutMsg = .Labels.LabelT
 
-         .Labels.SetOpts(0, 0, 0)
+         .Labels.LoadVariableInfo(0, 0, 0)
 
          .PlotSubType = _panelObjects(PCT).PlotSubType
 			.ShowRadiusPct = _panelObjects(PCT).ShowRadiusPct
@@ -254,14 +254,14 @@ Partial Public NotInheritable Class GSTwoPropsNI
          .Overlay = 0
          .Labels.XVar = "Information"
          .Labels.YVar = "Boundary Value"
-         .Labels.T = "Versus"
+         .Labels.LabelT = "Versus"
          .DataLabelVar = 0
-         .Labels.X = .Labels.XVar
-         .Labels.Y = .Labels.YVar
-         .Labels.T1 = ""
-         .OutMsg = .Labels.T
+         .Labels.LabelX = .Labels.XVar
+         .Labels.LabelY = .Labels.YVar
+         .Labels.TextLabel1 = ""
+         .OutMsg = .Labels.LabelT
 
-         .Labels.SetOpts(0, 0, 0)
+         .Labels.LoadVariableInfo(0, 0, 0)
 
          .PlotSubType = _panelObjects(PCT).PlotSubType
          .ShowRadiusPct = _panelObjects(PCT).ShowRadiusPct

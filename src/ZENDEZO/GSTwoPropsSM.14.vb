@@ -72,13 +72,13 @@ Namespace ZENDEZO
 			Tmp.Overlay = 0
 			Tmp.Labels.XVar = Reporting.StringTable.ReadString(568136)
 			Tmp.Labels.YVar = Reporting.StringTable.ReadString(567892)
-			Tmp.Labels.T = Reporting.StringTable.ReadString(567922)
+			Tmp.Labels.LabelT = Reporting.StringTable.ReadString(567922)
 			Tmp.DataLabelVar = 0
-			Tmp.Labels.X = Tmp.Labels.XVar
-			Tmp.Labels.Y = Tmp.Labels.YVar
-			Tmp.Labels.T1 = ""
-			Tmp.OutMsg = Tmp.Labels.T
-			Tmp.Labels.Init(0, 0, 0)
+			Tmp.Labels.LabelX = Tmp.Labels.XVar
+			Tmp.Labels.LabelY = Tmp.Labels.YVar
+			Tmp.Labels.TextLabel1 = ""
+			Tmp.OutMsg = Tmp.Labels.LabelT
+			Tmp.Labels.LoadVariableInfo(0, 0, 0)
 
 			Tmp.PlotSubType = _panelObjects(PlotGraph).PlotSubType
 			Tmp.ShowRadiusPct = _panelObjects(PlotGraph).ShowRadiusPct
@@ -235,13 +235,13 @@ Namespace ZENDEZO
 			Tmp.Overlay = 0
 			Tmp.Labels.XVar = Reporting.StringTable.ReadString(193437)
 			Tmp.Labels.YVar = Reporting.StringTable.ReadString(567892)
-			Tmp.Labels.T = Reporting.StringTable.ReadString(567922)
+			Tmp.Labels.LabelT = Reporting.StringTable.ReadString(567922)
 			Tmp.DataLabelVar = 0
-			Tmp.Labels.X = Tmp.Labels.XVar
-			Tmp.Labels.Y = Tmp.Labels.YVar
-			Tmp.Labels.T1 = ""
-			Tmp.OutMsg = Tmp.Labels.T
-			Tmp.Labels.Init(0, 0, 0)
+			Tmp.Labels.LabelX = Tmp.Labels.XVar
+			Tmp.Labels.LabelY = Tmp.Labels.YVar
+			Tmp.Labels.TextLabel1 = ""
+			Tmp.OutMsg = Tmp.Labels.LabelT
+			Tmp.Labels.LoadVariableInfo(0, 0, 0)
 
 			Tmp.PlotSubType = _panelObjects(PlotGraph).PlotSubType
 			Tmp.ShowRadiusPct = _panelObjects(PlotGraph).ShowRadiusPct

@@ -256,13 +256,13 @@ Partial Public NotInheritable Class GSTwoSurv
 
         InParms.Labels.XVar = LblInt
         InParms.Labels.YVar = "Information Time Proportion"
-        InParms.Labels.T = "Type I Error"      '= Type I Error
+        InParms.Labels.LabelT = "Type I Error"      '= Type I Error
         InParms.DataLabelVar = 0
-        InParms.Labels.X = InParms.Labels.XVar
-        InParms.Labels.Y = InParms.Labels.YVar
-        InParms.Labels.T1 = ""
-        InParms.OutMsg = InParms.Labels.T
-        InParms.Labels.AddCommonLabels(0, 0, 0)
+        InParms.Labels.LabelX = InParms.Labels.XVar
+        InParms.Labels.LabelY = InParms.Labels.YVar
+        InParms.Labels.TextLabel1 = ""
+        InParms.OutMsg = InParms.Labels.LabelT
+        InParms.Labels.LoadVariableInfo(0, 0, 0)
 
 
         With PanelObjects(PanelNo)

@@ -67,13 +67,13 @@ Partial Public NotInheritable Class GSTwoSurv
         VarPanel.Overlay = 0
         VarPanel.Labels.XVar = StringTable.ReadString(193483)
         VarPanel.Labels.YVar = StringTable.ReadString(567892)
-        VarPanel.Labels.T = StringTable.ReadString(567922)
+        VarPanel.Labels.LabelT = StringTable.ReadString(567922)
         VarPanel.DataLabelVar = 0
-        VarPanel.Labels.X = VarPanel.Labels.XVar
-        VarPanel.Labels.Y = VarPanel.Labels.YVar
-        VarPanel.Labels.T1 = ""
-        VarPanel.OutMsg = VarPanel.Labels.T
-        VarPanel.Labels.SetPaperTUL(0, 0, 0)
+        VarPanel.Labels.LabelX = VarPanel.Labels.XVar
+        VarPanel.Labels.LabelY = VarPanel.Labels.YVar
+        VarPanel.Labels.TextLabel1 = ""
+        VarPanel.OutMsg = VarPanel.Labels.LabelT
+        VarPanel.Labels.LoadVariableInfo(0, 0, 0)
 
         VarPanel.PlotSubType = PanelObjects(VarNum1).PlotSubType
         VarPanel.ShowRadiusPct = PanelObjects(VarNum1).ShowRadiusPct

@@ -63,13 +63,13 @@ Partial Public NotInheritable Class GSTwoSurvNI
         SPInParms.Overlay = 0
         SPInParms.Labels.XVar = "Effect Boundary Time"
         SPInParms.Labels.YVar = "Proportion Surviving"
-        SPInParms.Labels.T = "Response Boundary Plot"
+        SPInParms.Labels.LabelT = "Response Boundary Plot"
         SPInParms.DataLabelVar = 0
-        SPInParms.Labels.X = SPInParms.Labels.XVar
-        SPInParms.Labels.Y = SPInParms.Labels.YVar
-        SPInParms.Labels.T1 = ""
-        SPInParms.OutMsg = SPInParms.Labels.T
-        SPInParms.Labels.SetTimeLabels(0, 0, 0)
+        SPInParms.Labels.LabelX = SPInParms.Labels.XVar
+        SPInParms.Labels.LabelY = SPInParms.Labels.YVar
+        SPInParms.Labels.TextLabel1 = ""
+        SPInParms.OutMsg = SPInParms.Labels.LabelT
+        SPInParms.Labels.LoadVariableInfo(0, 0, 0)
 
         With _panelObjects(plt)
             SPInParms.PlotSubType = .PlotSubType
@@ -221,13 +221,13 @@ Partial Public NotInheritable Class GSTwoSurvNI
         SPInParms.Overlay = 0
         SPInParms.Labels.XVar = "Effect Boundary Number of Patients"
         SPInParms.Labels.YVar = "Proportion Surviving"
-        SPInParms.Labels.T = "Response Boundary Plot"
+        SPInParms.Labels.LabelT = "Response Boundary Plot"
         SPInParms.DataLabelVar = 0
-        SPInParms.Labels.X = SPInParms.Labels.XVar
-        SPInParms.Labels.Y = SPInParms.Labels.YVar
-        SPInParms.Labels.T1 = ""
-        SPInParms.OutMsg = SPInParms.Labels.T
-        SPInParms.Labels.SetTimeLabels(0, 0, 0)
+        SPInParms.Labels.LabelX = SPInParms.Labels.XVar
+        SPInParms.Labels.LabelY = SPInParms.Labels.YVar
+        SPInParms.Labels.TextLabel1 = ""
+        SPInParms.OutMsg = SPInParms.Labels.LabelT
+        SPInParms.Labels.LoadVariableInfo(0, 0, 0)
 
         With _panelObjects(plt)
             SPInParms.PlotSubType = .PlotSubType

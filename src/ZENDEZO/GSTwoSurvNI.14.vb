@@ -69,17 +69,17 @@ Partial Public NotInheritable Class GSTwoSurvNI
 
             .Labels.XVar = StringTable.ReadString(193437)
             .Labels.YVar = StringTable.ReadString(567892)
-            .Labels.T = StringTable.ReadString(567922)
+            .Labels.LabelT = StringTable.ReadString(567922)
 
             .DataLabelVar = 0
 
-            .Labels.X = .Labels.XVar
-            .Labels.Y = .Labels.YVar
-            .Labels.T1 = ""
+            .Labels.LabelX = .Labels.XVar
+            .Labels.LabelY = .Labels.YVar
+            .Labels.TextLabel1 = ""
 
-            .OutMsg = .Labels.T
+            .OutMsg = .Labels.LabelT
 
-            .Labels.SetLatestPlot(0, 0, 0)
+            .Labels.LoadVariableInfo(0, 0, 0)
 
             .PlotSubType = _panelObjects(PowLine).PlotSubType
             .ShowRadiusPct = _panelObjects(PowLine).ShowRadiusPct
@@ -279,17 +279,17 @@ Partial Public NotInheritable Class GSTwoSurvNI
 
             .Labels.XVar = StringTable.ReadString(193483)
             .Labels.YVar = StringTable.ReadString(567892)
-            .Labels.T = StringTable.ReadString(567922)
+            .Labels.LabelT = StringTable.ReadString(567922)
 
             .DataLabelVar = 0
 
-            .Labels.X = .Labels.XVar
-            .Labels.Y = .Labels.YVar
-            .Labels.T1 = ""
+            .Labels.LabelX = .Labels.XVar
+            .Labels.LabelY = .Labels.YVar
+            .Labels.TextLabel1 = ""
 
-            .OutMsg = .Labels.T
+            .OutMsg = .Labels.LabelT
 
-            .Labels.SetLatestPlot(0, 0, 0)
+            .Labels.LoadVariableInfo(0, 0, 0)
 
             .PlotSubType = _panelObjects(PowLine).PlotSubType
             .ShowRadiusPct = _panelObjects(PowLine).ShowRadiusPct

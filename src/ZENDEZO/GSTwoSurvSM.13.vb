@@ -66,13 +66,13 @@ Partial Public NotInheritable Class GSTwoSurvSM
         parms.Overlay = 0
         parms.Labels.XVar = StringTable.ReadString(193426)
         parms.Labels.YVar = StringTable.ReadString(567892)
-        parms.Labels.T = StringTable.ReadString(567922)
+        parms.Labels.LabelT = StringTable.ReadString(567922)
         parms.DataLabelVar = 0
-        parms.Labels.X = parms.Labels.XVar
-        parms.Labels.Y = parms.Labels.YVar
-        parms.Labels.T1 = ""
-        parms.OutMsg = parms.Labels.T
-        parms.Labels.SetDefaults(0, 0, 0)
+        parms.Labels.LabelX = parms.Labels.XVar
+        parms.Labels.LabelY = parms.Labels.YVar
+        parms.Labels.TextLabel1 = ""
+        parms.OutMsg = parms.Labels.LabelT
+        parms.Labels.LoadVariableInfo(0, 0, 0)
         Dim plotData() As LegendStructures.PlotArrayType
         Dim n As Integer
         With _panelObjects(plotIndex)
@@ -231,13 +231,13 @@ Partial Public NotInheritable Class GSTwoSurvSM
         parms.Overlay = 0
         parms.Labels.XVar = StringTable.ReadString(568136)
         parms.Labels.YVar = StringTable.ReadString(567892)
-        parms.Labels.T = StringTable.ReadString(567922)
+        parms.Labels.LabelT = StringTable.ReadString(567922)
         parms.DataLabelVar = 0
-        parms.Labels.X = parms.Labels.XVar
-        parms.Labels.Y = parms.Labels.YVar
-        parms.Labels.T1 = ""
-        parms.OutMsg = parms.Labels.T
-        parms.Labels.SetDefaults(0, 0, 0)
+        parms.Labels.LabelX = parms.Labels.XVar
+        parms.Labels.LabelY = parms.Labels.YVar
+        parms.Labels.TextLabel1 = ""
+        parms.OutMsg = parms.Labels.LabelT
+        parms.Labels.LoadVariableInfo(0, 0, 0)
         Dim plotData() As LegendStructures.PlotArrayType
         Dim n As Integer
         With _panelObjects(plotIndex)

@@ -71,15 +71,15 @@ Partial Public NotInheritable Class GSTwoSurvSM
       sparmsq.Overlay = OverlayType.No
       sparmsq.Labels.XVar = StringTable.ReadString(193437)
       sparmsq.Labels.YVar = StringTable.ReadString(567892)
-      sparmsq.Labels.T = StringTable.ReadString(567922)
+      sparmsq.Labels.LabelT = StringTable.ReadString(567922)
       sparmsq.DataLabelVar = 0
-      sparmsq.Labels.X = sparmsq.Labels.XVar
-      sparmsq.Labels.Y = sparmsq.Labels.YVar
+      sparmsq.Labels.LabelX = sparmsq.Labels.XVar
+      sparmsq.Labels.LabelY = sparmsq.Labels.YVar
 
 
-      sparmsq.Labels.T1 = ""
-      sparmsq.OutMsg = sparmsq.Labels.T
-      sparmsq.Labels.BuildAll(0, 0, 0)
+      sparmsq.Labels.TextLabel1 = ""
+      sparmsq.OutMsg = sparmsq.Labels.LabelT
+      sparmsq.Labels.LoadVariableInfo(0, 0, 0)
 
       sparmsq.PlotSubType = _panelObjects(GrpSeqRTFPnum).PlotSubType
       sparmsq.ShowRadiusPct = _panelObjects(GrpSeqRTFPnum).ShowRadiusPct
@@ -249,15 +249,15 @@ Partial Public NotInheritable Class GSTwoSurvSM
       sparmsq.Overlay = OverlayType.No
       sparmsq.Labels.XVar = StringTable.ReadString(193483)
       sparmsq.Labels.YVar = StringTable.ReadString(567892)
-      sparmsq.Labels.T = StringTable.ReadString(567922)
+      sparmsq.Labels.LabelT = StringTable.ReadString(567922)
       sparmsq.DataLabelVar = 0
-      sparmsq.Labels.X = sparmsq.Labels.XVar
-      sparmsq.Labels.Y = sparmsq.Labels.YVar
+      sparmsq.Labels.LabelX = sparmsq.Labels.XVar
+      sparmsq.Labels.LabelY = sparmsq.Labels.YVar
 
 
-      sparmsq.Labels.T1 = ""
-      sparmsq.OutMsg = sparmsq.Labels.T
-      sparmsq.Labels.BuildAll(0, 0, 0)
+      sparmsq.Labels.TextLabel1 = ""
+      sparmsq.OutMsg = sparmsq.Labels.LabelT
+      sparmsq.Labels.LoadVariableInfo(0, 0, 0)
 
       sparmsq.PlotSubType = _panelObjects(GrpSeqRTFPnum).PlotSubType
       sparmsq.ShowRadiusPct = _panelObjects(GrpSeqRTFPnum).ShowRadiusPct

@@ -69,13 +69,13 @@ Partial Public NotInheritable Class GSTwoMeansNI
         SPIn.Overlay = 0
         SPIn.Labels.XVar = Reporting.StringTable.ReadString(193437)
         SPIn.Labels.YVar = Reporting.StringTable.ReadString(567892)
-        SPIn.Labels.T = Reporting.StringTable.ReadString(567922)
+        SPIn.Labels.LabelT = Reporting.StringTable.ReadString(567922)
         SPIn.DataLabelVar = 0
-        SPIn.Labels.X = SPIn.Labels.XVar
-        SPIn.Labels.Y = SPIn.Labels.YVar
-        SPIn.Labels.T1 = ""
-        SPIn.OutMsg = SPIn.Labels.T
-        SPIn.Labels.SetTitleStyle(0, 0, 0)
+        SPIn.Labels.LabelX = SPIn.Labels.XVar
+        SPIn.Labels.LabelY = SPIn.Labels.YVar
+        SPIn.Labels.TextLabel1 = ""
+        SPIn.OutMsg = SPIn.Labels.LabelT
+        SPIn.Labels.LoadVariableInfo(0, 0, 0)
 
         SPIn.PlotSubType = _panelObjects(MaxLooks).PlotSubType
         SPIn.ShowRadiusPct = _panelObjects(MaxLooks).ShowRadiusPct

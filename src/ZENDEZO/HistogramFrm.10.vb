@@ -65,26 +65,26 @@ Partial Public NotInheritable Class HistogramFrm
                 Case GetSpinBox2().Name
                     ' List row n maps through _tLabIndexes(n + 1); for example, row 2 edits
                     ' TLab(_tLabIndexes(3)). TLab(0) is set separately by its own spin boxes.
-                    _histogram.Legend.TLab(_tLabIndexes(GetCheckedListBox1().SelectedIndex + 1)).VerticalSpace = GetSpinBox2().Value
+                    _histogram.Legend.TextLabels(_tLabIndexes(GetCheckedListBox1().SelectedIndex + 1)).VerticalSpace = GetSpinBox2().Value
                 Case GetSpinBoxControl56().Name
                     ' VLab rows use the same offset-by-one mapping through _vLabIndexes.
-                    _histogram.Legend.VLab(_vLabIndexes(GetCheckedListBoxControl40().SelectedIndex + 1)).VerticalSpace = GetSpinBoxControl56().Value
+                    _histogram.Legend.ValueLabels2(_vLabIndexes(GetCheckedListBoxControl40().SelectedIndex + 1)).VerticalSpace = GetSpinBoxControl56().Value
                 Case GetSpinBoxControl08().Name
-                    _histogram.Legend.TLab(0).Width = GetSpinBoxControl08().Value
+                    _histogram.Legend.TextLabels(0).Width = GetSpinBoxControl08().Value
                 Case GetSpinBox43().Name
-                    _histogram.Legend.TLab(_tLabIndexes(GetCheckedListBox1().SelectedIndex + 1)).Width = GetSpinBox43().Value
+                    _histogram.Legend.TextLabels(_tLabIndexes(GetCheckedListBox1().SelectedIndex + 1)).Width = GetSpinBox43().Value
                 Case GetSpinBoxControl12().Name
-                    _histogram.Legend.TLab(0).Length = GetSpinBoxControl12().Value
+                    _histogram.Legend.TextLabels(0).Length = GetSpinBoxControl12().Value
                 Case GetSpinBox32().Name
-                    _histogram.Legend.TLab(_tLabIndexes(GetCheckedListBox1().SelectedIndex + 1)).Length = GetSpinBox32().Value
+                    _histogram.Legend.TextLabels(_tLabIndexes(GetCheckedListBox1().SelectedIndex + 1)).Length = GetSpinBox32().Value
                 Case GetSpinBoxControl96().Name
-                    _histogram.Legend.VLab(0).Width = GetSpinBoxControl96().Value
+                    _histogram.Legend.ValueLabels2(0).Width = GetSpinBoxControl96().Value
                 Case GetSpinBoxControl70().Name
-                    _histogram.Legend.VLab(_vLabIndexes(GetCheckedListBoxControl40().SelectedIndex + 1)).Width = GetSpinBoxControl70().Value
+                    _histogram.Legend.ValueLabels2(_vLabIndexes(GetCheckedListBoxControl40().SelectedIndex + 1)).Width = GetSpinBoxControl70().Value
                 Case GetSpinBoxControl100().Name
-                    _histogram.Legend.VLab(0).Length = GetSpinBoxControl100().Value
+                    _histogram.Legend.ValueLabels2(0).Length = GetSpinBoxControl100().Value
                 Case GetSpinBoxControl66().Name
-                    _histogram.Legend.VLab(_vLabIndexes(GetCheckedListBoxControl40().SelectedIndex + 1)).Length = GetSpinBoxControl66().Value
+                    _histogram.Legend.ValueLabels2(_vLabIndexes(GetCheckedListBoxControl40().SelectedIndex + 1)).Length = GetSpinBoxControl66().Value
                 Case GetSpinBox06().Name
                     _histogram.PlotDataSet.Margin(2) = GetSpinBox06().Value
                 Case GetSpinBox052().Name

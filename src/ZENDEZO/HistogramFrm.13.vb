@@ -112,7 +112,7 @@ Partial Class HistogramFrm
                 _vLabIndexes(j) = i
                 ' VLab is indexed by line number here, so it must cover every line index up to
                 ' NumLines.
-                If _histogram.Legend.VLab(i).Show = 0 Then
+                If _histogram.Legend.ValueLabels2(i).Show = 0 Then
                     b = False
                 Else
                     b = True
@@ -124,12 +124,12 @@ Partial Class HistogramFrm
         For i = _histogram.NumLines + 1 To _histogram.Legend.NumVLab
             j = j + 1
             _vLabIndexes(j) = i
-            If _histogram.Legend.VLab(i).Show = 0 Then
+            If _histogram.Legend.ValueLabels2(i).Show = 0 Then
                 b = False
             Else
                 b = True
             End If
-            Dim ff As Integer = CheckedListBoxControl40.Items.Add(_histogram.Legend.VLab(i).RefLineLabel, b)
+            Dim ff As Integer = CheckedListBoxControl40.Items.Add(_histogram.Legend.ValueLabels2(i).RefLineLabel, b)
         Next i
 
         ' Selection is set only when at least one item was added, so an empty list keeps
@@ -257,7 +257,7 @@ Partial Class HistogramFrm
             ' text is set below.
             Reporting.ChartHelpers.FillComboFromDelimited(ComboBox6, s(i - 1))
 
-            With _histogram.Legend.TLab(i)
+            With _histogram.Legend.TextLabels(i)
                 If b = False Then
                     .Show = 0
                     Panel83.Enabled = False
@@ -347,7 +347,7 @@ Partial Class HistogramFrm
         ' Entries outside 1..NumVLab are skipped. The panel follows the stored Show flag, not the
         ' check state.
         If jj <= _histogram.Legend.NumVLab And jj > 0 Then
-            With _histogram.Legend.VLab(jj)
+            With _histogram.Legend.ValueLabels2(jj)
                 If .Show = 0 Then
                     PanelControl42.Enabled = False
                 Else

@@ -110,7 +110,7 @@ Partial Public NotInheritable Class HistogramFrm
             ' example, if only the histogram and normal lines are active, the rows map to slots 1
             ' = 1 and 2 = 4.
             _tLabIndexes(Po) = 1
-            If _histogram.Legend.TLab(_tLabIndexes(Po)).Show = 0 Then
+            If _histogram.Legend.TextLabels(_tLabIndexes(Po)).Show = 0 Then
                 TickBox = False
             Else
                 TickBox = True
@@ -123,7 +123,7 @@ Partial Public NotInheritable Class HistogramFrm
         If _histogram.DTraceLine.ActiveLine <> 0 Then
             Po = Po + 1
             _tLabIndexes(Po) = 2
-            If _histogram.Legend.TLab(_tLabIndexes(Po)).Show = 0 Then
+            If _histogram.Legend.TextLabels(_tLabIndexes(Po)).Show = 0 Then
                 TickBox = False
             Else
                 TickBox = True
@@ -136,7 +136,7 @@ Partial Public NotInheritable Class HistogramFrm
         If _histogram.FreqPoly.ActiveLine <> 0 Then
             Po = Po + 1
             _tLabIndexes(Po) = 3
-            If _histogram.Legend.TLab(_tLabIndexes(Po)).Show = 0 Then
+            If _histogram.Legend.TextLabels(_tLabIndexes(Po)).Show = 0 Then
                 TickBox = False
             Else
                 TickBox = True
@@ -149,7 +149,7 @@ Partial Public NotInheritable Class HistogramFrm
         If _histogram.Normal.ActiveLine <> 0 Then
             Po = Po + 1
             _tLabIndexes(Po) = 4
-            If _histogram.Legend.TLab(_tLabIndexes(Po)).Show = 0 Then
+            If _histogram.Legend.TextLabels(_tLabIndexes(Po)).Show = 0 Then
                 TickBox = False
             Else
                 TickBox = True
@@ -162,7 +162,7 @@ Partial Public NotInheritable Class HistogramFrm
         If _histogram.MeanLineHort.ActiveLine <> 0 Then
             Po = Po + 1
             _tLabIndexes(Po) = 5
-            If _histogram.Legend.TLab(_tLabIndexes(Po)).Show = 0 Then
+            If _histogram.Legend.TextLabels(_tLabIndexes(Po)).Show = 0 Then
                 TickBox = False
             Else
                 TickBox = True
@@ -235,16 +235,16 @@ Partial Public NotInheritable Class HistogramFrm
         ' The old entries are cloned before the ReDim below, because ReDim without Preserve
         ' discards every existing VLab entry.
         For I = 0 To _histogram.Legend.NumVLab
-            LDCVNewPos(I) = CType(_histogram.Legend.VLab(I).Clone, LegendStructures.LegendGroupType)
+            LDCVNewPos(I) = CType(_histogram.Legend.ValueLabels2(I).Clone, LegendStructures.LegendGroupType)
         Next
 
         _histogram.Legend.NumVLab = _histogram.NumLines + _histogram.NumExtraLines
-        ReDim _histogram.Legend.VLab(_histogram.Legend.NumVLab)
+        ReDim _histogram.Legend.ValueLabels2(_histogram.Legend.NumVLab)
 
         ' The kept prefix is copied by position, so the CountCombinations result must not exceed
         ' either the old or the new upper bound.
         For I = 0 To SpecialFunctions.CountCombinations(NumExtraVLines, _histogram.NumLines)
-            _histogram.Legend.VLab(I) = CType(LDCVNewPos(I).Clone, LegendStructures.LegendGroupType)
+            _histogram.Legend.ValueLabels2(I) = CType(LDCVNewPos(I).Clone, LegendStructures.LegendGroupType)
         Next
 
         J = SpecialFunctions.CountCombinations(NumExtraVLines, _histogram.NumLines)
@@ -264,12 +264,12 @@ Partial Public NotInheritable Class HistogramFrm
             J = J + 1
 
             If Find > 0 Then
-                _histogram.Legend.VLab(J) = CType(LDCVNewPos(Find).Clone, LegendStructures.LegendGroupType)
+                _histogram.Legend.ValueLabels2(J) = CType(LDCVNewPos(Find).Clone, LegendStructures.LegendGroupType)
             Else
 
                 ' An extra line with no earlier entry gets a hidden default entry, with bold text,
                 ' length 20 and width 1.
-                With _histogram.Legend.VLab(J)
+                With _histogram.Legend.ValueLabels2(J)
                     .TxT.SetText(1, ExVRefName)
                     .TxT.SetBold(1)
                     .Title.SetText(1, StringTable.ReadString(50523))

@@ -239,29 +239,29 @@ Partial Public NotInheritable Class HistogramFrm
                 ' and an empty selection (SelectedIndex -1) reads entry 0. The flag is stored only
                 ' for the legend label currently picked in the combo.
                 TNewColumnIndex = _tLabIndexes(ComboBoxHor_VarsIndex.SelectedIndex + 1)
-                PlotRenderer3.SetFlagFromCheckBox(CheckBoxHor_NewRows, _histogram.Legend.TLab(TNewColumnIndex).NewColumn)
+                PlotRenderer3.SetFlagFromCheckBox(CheckBoxHor_NewRows, _histogram.Legend.TextLabels(TNewColumnIndex).NewColumn)
 
             Case CheckBoxVert_NewRows.Name
                 ' The vertical lists use the same one-based offset, through _vLabIndexes and
                 ' ComboBoxVert_VarsIndex.
                 VNewColumnIndex = _vLabIndexes(ComboBoxVert_VarsIndex.SelectedIndex + 1)
-                PlotRenderer3.SetFlagFromCheckBox(CheckBoxVert_NewRows, _histogram.Legend.VLab(VNewColumnIndex).NewColumn)
+                PlotRenderer3.SetFlagFromCheckBox(CheckBoxVert_NewRows, _histogram.Legend.ValueLabels2(VNewColumnIndex).NewColumn)
 
             Case CheckBoxHor_ShowVertSpace.Name
                 TVertSpaceIndex = _tLabIndexes(ComboBoxHor_VarsIndex.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxHor_ShowVertSpace, PanelHor_ShowVertSpace, _histogram.Legend.TLab(TVertSpaceIndex).ShowVertSpace)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxHor_ShowVertSpace, PanelHor_ShowVertSpace, _histogram.Legend.TextLabels(TVertSpaceIndex).ShowVertSpace)
 
             Case CheckBoxVert_ShowVertSpace.Name
                 VVertSpaceIndex = _vLabIndexes(ComboBoxVert_VarsIndex.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxVert_ShowVertSpace, PanelVert_ShowVertSpace, _histogram.Legend.VLab(VVertSpaceIndex).ShowVertSpace)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxVert_ShowVertSpace, PanelVert_ShowVertSpace, _histogram.Legend.ValueLabels2(VVertSpaceIndex).ShowVertSpace)
 
             Case CheckBoxHor_CustomTitle.Name
                 TCustomTitleIndex = _tLabIndexes(ComboBoxHor_VarsIndex.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxHor_CustomTitle, PanelHor_CustomTitle, _histogram.Legend.TLab(TCustomTitleIndex).CustomTitle)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxHor_CustomTitle, PanelHor_CustomTitle, _histogram.Legend.TextLabels(TCustomTitleIndex).CustomTitle)
 
             Case CheckBoxVert_CustomTitle.Name
                 VCustomTitleIndex = _vLabIndexes(ComboBoxVert_VarsIndex.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxVert_CustomTitle, PanelVert_CustomTitle, _histogram.Legend.VLab(VCustomTitleIndex).CustomTitle)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxVert_CustomTitle, PanelVert_CustomTitle, _histogram.Legend.ValueLabels2(VCustomTitleIndex).CustomTitle)
 
             Case CheckBoxHor_ShowGroups.Name
                 ' ShowGroups drives two panels at once, the group panel and its label-distance
@@ -270,39 +270,39 @@ Partial Public NotInheritable Class HistogramFrm
 
             Case CheckBoxHor_CustomFont.Name
                 TCustomFontIndex = _tLabIndexes(ComboBoxHor_VarsIndex.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxHor_CustomFont, PanelHor_CustomFont, _histogram.Legend.TLab(TCustomFontIndex).CustomFont)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxHor_CustomFont, PanelHor_CustomFont, _histogram.Legend.TextLabels(TCustomFontIndex).CustomFont)
 
             Case CheckBoxHor_ShowByGroups.Name
                 TByGroupsIndex = _tLabIndexes(ComboBoxHor_VarsIndex.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxHor_ShowByGroups, PanelHor_ShowByGroups, _histogram.Legend.TLab(TByGroupsIndex).ShowByGroups)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxHor_ShowByGroups, PanelHor_ShowByGroups, _histogram.Legend.TextLabels(TByGroupsIndex).ShowByGroups)
 
             Case CheckBoxHor_CustomLayout.Name
                 TCustomLayoutIndex = _tLabIndexes(ComboBoxHor_VarsIndex.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxHor_CustomLayout, PanelHor_CustomLayout, _histogram.Legend.TLab(TCustomLayoutIndex).CustomLayout)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxHor_CustomLayout, PanelHor_CustomLayout, _histogram.Legend.TextLabels(TCustomLayoutIndex).CustomLayout)
 
             Case CheckBoxHor_CustomWidth.Name
                 TCustomWidthIndex = _tLabIndexes(ComboBoxHor_VarsIndex.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxHor_CustomWidth, PanelHor_CustomWidth, _histogram.Legend.TLab(TCustomWidthIndex).CustomWidth)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxHor_CustomWidth, PanelHor_CustomWidth, _histogram.Legend.TextLabels(TCustomWidthIndex).CustomWidth)
 
             Case CheckBoxHor_CustomLength.Name
                 TCustomLengthIndex = _tLabIndexes(ComboBoxHor_VarsIndex.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxHor_CustomLength, PanelHor_CustomLength, _histogram.Legend.TLab(TCustomLengthIndex).CustomLength)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxHor_CustomLength, PanelHor_CustomLength, _histogram.Legend.TextLabels(TCustomLengthIndex).CustomLength)
 
             Case CheckBoxVert_CustomFont.Name
                 VCustomFontIndex = _vLabIndexes(ComboBoxVert_VarsIndex.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxVert_CustomFont, PanelVert_CustomFont, _histogram.Legend.VLab(VCustomFontIndex).CustomFont)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxVert_CustomFont, PanelVert_CustomFont, _histogram.Legend.ValueLabels2(VCustomFontIndex).CustomFont)
 
             Case CheckBoxVert_CustomLayout.Name
                 VCustomLayoutIndex = _vLabIndexes(ComboBoxVert_VarsIndex.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxVert_CustomLayout, PanelVert_CustomLayout, _histogram.Legend.VLab(VCustomLayoutIndex).CustomLayout)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxVert_CustomLayout, PanelVert_CustomLayout, _histogram.Legend.ValueLabels2(VCustomLayoutIndex).CustomLayout)
 
             Case CheckBoxVert_CustomWidth.Name
                 VCustomWidthIndex = _vLabIndexes(ComboBoxVert_VarsIndex.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxVert_CustomWidth, PanelVert_CustomWidth, _histogram.Legend.VLab(VCustomWidthIndex).CustomWidth)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxVert_CustomWidth, PanelVert_CustomWidth, _histogram.Legend.ValueLabels2(VCustomWidthIndex).CustomWidth)
 
             Case CheckBoxVert_CustomLength.Name
                 VCustomLengthIndex = _vLabIndexes(ComboBoxVert_VarsIndex.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxVert_CustomLength, PanelVert_CustomLength, _histogram.Legend.VLab(VCustomLengthIndex).CustomLength)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxVert_CustomLength, PanelVert_CustomLength, _histogram.Legend.ValueLabels2(VCustomLengthIndex).CustomLength)
 
             Case CheckBoxHor_Title.Name
                 ' Horizontal titles are stored in Title1 and vertical ones in Title2. The indices

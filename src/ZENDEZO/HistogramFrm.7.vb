@@ -141,7 +141,7 @@ Partial Public Class HistogramFrm
 				
 			Case GetButtonControl30.Name
 				_intSetting3 = 22
-				Reporting.LineStyleEditor.EditTextButton(GetButtonControl30, _histogram.Legend.TLab(0).TxT, Reporting.ResourceStrings.ReadString(206251), _formTypeCode)
+				Reporting.LineStyleEditor.EditTextButton(GetButtonControl30, _histogram.Legend.TextLabels(0).TxT, Reporting.ResourceStrings.ReadString(206251), _formTypeCode)
 				
 			Case GetButton6.Name
 				_intSetting3 = 23
@@ -149,56 +149,56 @@ Partial Public Class HistogramFrm
 				' Position 0 therefore maps through _tLabIndexes(1). With nothing selected,
 				' SelectedIndex is -1 and entry 0 is read.
 				i = _tLabIndexes(GetCheckedListBox1.SelectedIndex + 1)
-				Reporting.LineStyleEditor.EditTextButton(GetButton6, _histogram.Legend.TLab(i).TxT, Reporting.ResourceStrings.ReadString(206346) & _stringArray4(i) & Reporting.ResourceStrings.ReadString(49844), _formTypeCode)
+				Reporting.LineStyleEditor.EditTextButton(GetButton6, _histogram.Legend.TextLabels(i).TxT, Reporting.ResourceStrings.ReadString(206346) & _stringArray4(i) & Reporting.ResourceStrings.ReadString(49844), _formTypeCode)
 				
 			Case GetButtonControl28.Name
 				_intSetting3 = 24
-				Reporting.LineStyleEditor.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(206389), _histogram.Legend.TLab(0).TxT, _formTypeCode)
+				Reporting.LineStyleEditor.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(206389), _histogram.Legend.TextLabels(0).TxT, _formTypeCode)
 				
 			Case GetButton52.Name
 				_intSetting3 = 25
 				j = _tLabIndexes(GetCheckedListBox1.SelectedIndex + 1)
-				Reporting.LineStyleEditor.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(206346) & _stringArray4(j) & Reporting.ResourceStrings.ReadString(49903), _histogram.Legend.TLab(j).TxT, _formTypeCode)
+				Reporting.LineStyleEditor.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(206346) & _stringArray4(j) & Reporting.ResourceStrings.ReadString(49903), _histogram.Legend.TextLabels(j).TxT, _formTypeCode)
 				
 			Case GetButtonNC2.Name
 				_intSetting3 = 26
-				Reporting.LineStyleEditor.EditTextButton(GetButtonNC2, _histogram.Legend.VLab(0).TxT, Reporting.ResourceStrings.ReadString(49932), _formTypeCode)
+				Reporting.LineStyleEditor.EditTextButton(GetButtonNC2, _histogram.Legend.ValueLabels2(0).TxT, Reporting.ResourceStrings.ReadString(49932), _formTypeCode)
 				
 			Case GetButtonControl78.Name
 				_intSetting3 = 27
 				' The value-label list maps through _vLabIndexes in the same way. The prompt shows
 				' the mapped index m, not the list position.
 				m = _vLabIndexes(GetCheckedListBoxControl40.SelectedIndex + 1)
-				Reporting.LineStyleEditor.EditTextButton(GetButtonControl78, _histogram.Legend.VLab(m).TxT, Reporting.ResourceStrings.ReadString(50023) & m.ToString & Reporting.ResourceStrings.ReadString(49767), _formTypeCode)
+				Reporting.LineStyleEditor.EditTextButton(GetButtonControl78, _histogram.Legend.ValueLabels2(m).TxT, Reporting.ResourceStrings.ReadString(50023) & m.ToString & Reporting.ResourceStrings.ReadString(49767), _formTypeCode)
 				
 			Case GetButtonNC1.Name
 				_intSetting3 = 28
-				Reporting.LineStyleEditor.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(50060), _histogram.Legend.VLab(0).TxT, _formTypeCode)
+				Reporting.LineStyleEditor.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(50060), _histogram.Legend.ValueLabels2(0).TxT, _formTypeCode)
 				
 			Case GetButtonControl74.Name
 				_intSetting3 = 29
 				n = _vLabIndexes(GetCheckedListBoxControl40.SelectedIndex + 1)
-				Reporting.LineStyleEditor.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(50023) & n.ToString & Reporting.ResourceStrings.ReadString(49740), _histogram.Legend.VLab(n).TxT, _formTypeCode)
+				Reporting.LineStyleEditor.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(50023) & n.ToString & Reporting.ResourceStrings.ReadString(49740), _histogram.Legend.ValueLabels2(n).TxT, _formTypeCode)
 				
 			Case GetButton42.Name
 				_intSetting3 = 37
 				o = _tLabIndexes(GetCheckedListBox1.SelectedIndex + 1)
-				Reporting.LineStyleEditor.EditTextButton(GetButton42, _histogram.Legend.TLab(o).Title, Reporting.ResourceStrings.ReadString(50430), _formTypeCode)
+				Reporting.LineStyleEditor.EditTextButton(GetButton42, _histogram.Legend.TextLabels(o).Title, Reporting.ResourceStrings.ReadString(50430), _formTypeCode)
 				
 			Case GetButton32.Name
 				_intSetting3 = 38
 				r = _tLabIndexes(GetCheckedListBox1.SelectedIndex + 1)
-				Reporting.LineStyleEditor.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(206454) & r.ToString & Reporting.ResourceStrings.ReadString(50403), _histogram.Legend.TLab(r).Title, _formTypeCode)
+				Reporting.LineStyleEditor.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(206454) & r.ToString & Reporting.ResourceStrings.ReadString(50403), _histogram.Legend.TextLabels(r).Title, _formTypeCode)
 				
 			Case GetButtonControl48.Name
 				_intSetting3 = 39
 				x = _vLabIndexes(GetCheckedListBoxControl40.SelectedIndex + 1)
-				Reporting.LineStyleEditor.EditTextButton(GetButtonControl48, _histogram.Legend.VLab(x).Title, Reporting.ResourceStrings.ReadString(50526), _formTypeCode)
+				Reporting.LineStyleEditor.EditTextButton(GetButtonControl48, _histogram.Legend.ValueLabels2(x).Title, Reporting.ResourceStrings.ReadString(50526), _formTypeCode)
 				
 			Case GetButtonControl46.Name
 				_intSetting3 = 40
 				y = _vLabIndexes(GetCheckedListBoxControl40.SelectedIndex + 1)
-				Reporting.LineStyleEditor.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(50619) & y.ToString & Reporting.ResourceStrings.ReadString(50403), _histogram.Legend.VLab(y).Title, _formTypeCode)
+				Reporting.LineStyleEditor.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(50619) & y.ToString & Reporting.ResourceStrings.ReadString(50403), _histogram.Legend.ValueLabels2(y).Title, _formTypeCode)
 				
 			Case GetButton01.Name
 				_intSetting3 = 201
@@ -305,14 +305,14 @@ Partial Public Class HistogramFrm
 				Dim VLabsTemp(_histogram.Legend.NumVLab) As Reporting.LegendStructures.LegendGroupType
 				Dim ScreenRows As Integer
 				For CountJ As Integer = 0 To _histogram.Legend.NumVLab
-					VLabsTemp(CountJ) = CType(_histogram.Legend.VLab(CountJ).Clone(), Reporting.LegendStructures.LegendGroupType)
+					VLabsTemp(CountJ) = CType(_histogram.Legend.ValueLabels2(CountJ).Clone(), Reporting.LegendStructures.LegendGroupType)
 				Next CountJ
 				
 				' The legend always holds one value entry per line, followed by the extra-line
 				' entries. For example, NumLines 4 (after the add) and NumExtraLines 2 give
 				' NumVLab 6.
 				_histogram.Legend.NumVLab = _histogram.NumLines + _histogram.NumExtraLines
-				ReDim _histogram.Legend.VLab(_histogram.Legend.NumVLab)
+				ReDim _histogram.Legend.ValueLabels2(_histogram.Legend.NumVLab)
 				
 				ScreenRows = 0
 				' Entries below the new line index are restored from the snapshot, and the slot at
@@ -320,9 +320,9 @@ Partial Public Class HistogramFrm
 				' 3 are copied and entry 4 is configured.
 				For CountJ As Integer = 0 To _histogram.NumLines
 					If CountJ < _histogram.NumLines Then
-						_histogram.Legend.VLab(CountJ) = CType(VLabsTemp(CountJ).Clone(), Reporting.LegendStructures.LegendGroupType)
+						_histogram.Legend.ValueLabels2(CountJ) = CType(VLabsTemp(CountJ).Clone(), Reporting.LegendStructures.LegendGroupType)
 					Else
-						Reporting.PlotRenderer3.ConfigureLegendGroup(3, _histogram.NumLines, _histogram.Legend.VLab(CountJ))
+						Reporting.PlotRenderer3.ConfigureLegendGroup(3, _histogram.NumLines, _histogram.Legend.ValueLabels2(CountJ))
 					End If
 					
 					ScreenRows = ScreenRows + 1
@@ -331,7 +331,7 @@ Partial Public Class HistogramFrm
 				' Extra-line entries move up one slot to make room. With NumLines 4, old entries 4
 				' and 5 become VLab(5) and VLab(6).
 				For CountJ As Integer = 1 To _histogram.NumExtraLines
-					_histogram.Legend.VLab(CountJ + _histogram.NumLines) = CType(VLabsTemp(CountJ + _histogram.NumLines - 1).Clone(), Reporting.LegendStructures.LegendGroupType)
+					_histogram.Legend.ValueLabels2(CountJ + _histogram.NumLines) = CType(VLabsTemp(CountJ + _histogram.NumLines - 1).Clone(), Reporting.LegendStructures.LegendGroupType)
 				Next CountJ
 				
 				
@@ -346,7 +346,7 @@ Partial Public Class HistogramFrm
 					' The same index is removed from both Line and the legend VLab array so the
 					' two stay aligned. The NumLines > 1 test keeps at least one line.
 					Reporting.PlotFormFactory.RemoveArrayItem(_histogram.NumLines, l, _histogram.Line)
-					Reporting.PlotFormFactory.RemoveArrayItem(_histogram.Legend.NumVLab, l, _histogram.Legend.VLab)
+					Reporting.PlotFormFactory.RemoveArrayItem(_histogram.Legend.NumVLab, l, _histogram.Legend.ValueLabels2)
 					PopulateLineList(_histogram.NumLines - 1)
 					PopulateLegendList2(_histogram.NumLines - 1)
 				End If

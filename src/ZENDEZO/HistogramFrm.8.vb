@@ -26,7 +26,7 @@ Partial Public NotInheritable Class HistogramFrm
          Case GetComboBox6().Name
             ' List row plus one indexes _tLabIndexes. With no row selected, SelectedIndex is -1
             ' and entry 0 is used.
-            _histogram.Legend.TLab(_tLabIndexes(GetCheckedListBox1().SelectedIndex + 1)).TxT.Text = GetComboBox6().Text
+            _histogram.Legend.TextLabels(_tLabIndexes(GetCheckedListBox1().SelectedIndex + 1)).TxT.Text = GetComboBox6().Text
 
          Case GetComboBox27().Name
             ' Axis is zero-based, so "1 - 1" is the first of the four axes (0 to 3).
@@ -170,7 +170,7 @@ Partial Public NotInheritable Class HistogramFrm
             iPos = _tLabIndexes(e.Index + 1)
             ' Only act if legend prop is NOT being read in
             If iPos <= _histogram.Legend.NumTLab And iPos > 0 Then
-               With _histogram.Legend.TLab(iPos)
+               With _histogram.Legend.TextLabels(iPos)
                   If e.NewValue = CheckState.Unchecked Then
                      ' Show is stored as 0 or 1, and the option panels are enabled to match the
                      ' tick.
@@ -190,7 +190,7 @@ Partial Public NotInheritable Class HistogramFrm
             i = _vLabIndexes(e.Index + 1)
             ' Only act if legend prop is NOT being read in
             If i <= _histogram.Legend.NumVLab And i > 0 Then
-               With _histogram.Legend.VLab(i)
+               With _histogram.Legend.ValueLabels2(i)
                   If e.NewValue = CheckState.Unchecked Then
                      .Show = 0
                      GetPanelControl42().Enabled = False

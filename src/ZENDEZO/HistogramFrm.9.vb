@@ -142,10 +142,10 @@ Partial Public NotInheritable Class HistogramFrm
 				' List positions are zero-based and the index map is one-based, so selected item 0
 				' reads _tLabIndexes(1). With no selection (-1) this reads element 0.
 				Change = _tLabIndexes(GetCheckedListBox1().SelectedIndex + 1)
-				_histogram.Legend.TLab(Change).ShowSymbols = GetComboBox42().SelectedIndex
+				_histogram.Legend.TextLabels(Change).ShowSymbols = GetComboBox42().SelectedIndex
 			Case GetComboBox53().Name
 				Change = _tLabIndexes(GetCheckedListBox1().SelectedIndex + 1)
-				_histogram.Legend.TLab(Change).LabelOrder = GetComboBox53().SelectedIndex
+				_histogram.Legend.TextLabels(Change).LabelOrder = GetComboBox53().SelectedIndex
 			Case GetComboBox222().Name
 				_histogram.Legend.EntryDirection = GetComboBox222().SelectedIndex
 			Case GetComboBox21().Name
@@ -240,13 +240,13 @@ Partial Public NotInheritable Class HistogramFrm
 						.LocationH(.LayType) = GetTextBox03().Text
 					End With
 				Case GetTextBox1().Name
-					_histogram.Legend.TLab(_tLabIndexes(GetCheckedListBox1().SelectedIndex + 1)).CombiningText = GetTextBox1().Text
+					_histogram.Legend.TextLabels(_tLabIndexes(GetCheckedListBox1().SelectedIndex + 1)).CombiningText = GetTextBox1().Text
 				Case GetTextBoxControl62().Name
-					_histogram.Legend.VLab(_vLabIndexes(GetCheckedListBoxControl40().SelectedIndex + 1)).TxT.Text = GetTextBoxControl62().Text
+					_histogram.Legend.ValueLabels2(_vLabIndexes(GetCheckedListBoxControl40().SelectedIndex + 1)).TxT.Text = GetTextBoxControl62().Text
 				Case GetTextBox2().Name
-					_histogram.Legend.TLab(_tLabIndexes(GetCheckedListBox1().SelectedIndex + 1)).Title.Text = GetTextBox2().Text
+					_histogram.Legend.TextLabels(_tLabIndexes(GetCheckedListBox1().SelectedIndex + 1)).Title.Text = GetTextBox2().Text
 				Case GetTextBoxControl50().Name
-					_histogram.Legend.VLab(_vLabIndexes(GetCheckedListBoxControl40().SelectedIndex + 1)).Title.Text = GetTextBoxControl50().Text
+					_histogram.Legend.ValueLabels2(_vLabIndexes(GetCheckedListBoxControl40().SelectedIndex + 1)).Title.Text = GetTextBoxControl50().Text
 				' Any TextBox not named above lands here and maps the CheckedListBox55 selection
 				' through GroupOrder before calling ReservedIndexHandler.
 				Case Else

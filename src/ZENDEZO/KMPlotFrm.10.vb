@@ -69,18 +69,18 @@ Partial Public NotInheritable Class KMPlotFrm
 				Case GetSpinBoxSlot51().Name
 					' GLab(0) has its own pair of boxes. The per-group boxes below address the
 					' other entries.
-					Plot.AtRiskTable.Table.GLab(0).Width = GetSpinBoxSlot51().Value
+					Plot.AtRiskTable.Table.GroupLabels(0).Width = GetSpinBoxSlot51().Value
 				Case GetSpinBoxSlot36().Name
-					Plot.AtRiskTable.Table.GLab(0).Length = GetSpinBoxSlot36().Value
+					Plot.AtRiskTable.Table.GroupLabels(0).Length = GetSpinBoxSlot36().Value
 				Case GetSpinBoxSlot29().Name
 					' A list position is turned into a group number through GroupOrder. For
 					' example, row 0 reads GroupOrder(1), so the GLab index can differ from the
 					' row shown.
 					Dim G As Integer = Plot.AtRiskTable.Table.GroupOrder(GetCheckedListBoxSlot07().SelectedIndex + 1)
-					Plot.AtRiskTable.Table.GLab(G).Width = GetSpinBoxSlot29().Value
+					Plot.AtRiskTable.Table.GroupLabels(G).Width = GetSpinBoxSlot29().Value
 				Case GetSpinBoxSlot28().Name
 					Dim G As Integer = Plot.AtRiskTable.Table.GroupOrder(GetCheckedListBoxSlot07().SelectedIndex + 1)
-					Plot.AtRiskTable.Table.GLab(G).Length = GetSpinBoxSlot28().Value
+					Plot.AtRiskTable.Table.GroupLabels(G).Length = GetSpinBoxSlot28().Value
 
 				Case GetSpinBox10().Name
 					Plot.Legend.MarginInside(0) = GetSpinBox10().Value
@@ -114,46 +114,46 @@ Partial Public NotInheritable Class KMPlotFrm
 				Case SpinBox1().Name
 					Plot.Legend.ShiftH = SpinBox1().Value
 				Case GetSpinBox122().Name
-					Plot.Legend.SLab(0).SymbolSize = GetSpinBox122().Value
+					Plot.Legend.SymbolLabels(0).SymbolSize = GetSpinBox122().Value
 				Case GetSpinBox11().Name
 					' _intArrayB maps the list row to an SLab index, just as _groupIndexMap and
 					' _vLabOrder do for TLab and VLab.
-					Plot.Legend.SLab(_intArrayB(GetCheckedList2().SelectedIndex + 1)).SymbolSize = GetSpinBox11().Value
+					Plot.Legend.SymbolLabels(_intArrayB(GetCheckedList2().SelectedIndex + 1)).SymbolSize = GetSpinBox11().Value
 				Case GetSpinBox46().Name
-					Plot.Legend.GLab(0).Width = GetSpinBox46().Value
+					Plot.Legend.GroupLabels(0).Width = GetSpinBox46().Value
 				Case GetSpinBox3().Name
-					Plot.Legend.GLab(0).Length = GetSpinBox3().Value
+					Plot.Legend.GroupLabels(0).Length = GetSpinBox3().Value
 				Case GetSpinBox50().Name
 					Dim G As Integer = Plot.Legend.GroupOrder(GetCheckedList4().SelectedIndex + 1)
-					Plot.Legend.GLab(G).Width = GetSpinBox50().Value
+					Plot.Legend.GroupLabels(G).Width = GetSpinBox50().Value
 				Case GetSpinBox52().Name
 					Dim G As Integer = Plot.Legend.GroupOrder(GetCheckedList4().SelectedIndex + 1)
-					Plot.Legend.GLab(G).Length = GetSpinBox52().Value
+					Plot.Legend.GroupLabels(G).Length = GetSpinBox52().Value
 				Case GetSpinBox1().Name
 					Dim G As Integer = Plot.Legend.GroupOrder(GetCheckedList4().SelectedIndex + 1)
-					Plot.Legend.GLab(G).VerticalSpace = GetSpinBox1().Value
+					Plot.Legend.GroupLabels(G).VerticalSpace = GetSpinBox1().Value
 				Case GetSpinBox23().Name
-					Plot.Legend.TLab(_groupIndexMap(GetCheckedList1().SelectedIndex + 1)).VerticalSpace = GetSpinBox23().Value
+					Plot.Legend.TextLabels(_groupIndexMap(GetCheckedList1().SelectedIndex + 1)).VerticalSpace = GetSpinBox23().Value
 				Case GetSpinBox33().Name
-					Plot.Legend.VLab(_vLabOrder(GetCheckedList3().SelectedIndex + 1)).VerticalSpace = GetSpinBox33().Value
+					Plot.Legend.ValueLabels2(_vLabOrder(GetCheckedList3().SelectedIndex + 1)).VerticalSpace = GetSpinBox33().Value
 				Case GetSpinBox4().Name
-					Plot.Legend.SLab(_intArrayB(GetCheckedList2().SelectedIndex + 1)).VerticalSpace = GetSpinBox4().Value
+					Plot.Legend.SymbolLabels(_intArrayB(GetCheckedList2().SelectedIndex + 1)).VerticalSpace = GetSpinBox4().Value
 				Case GetSpinBox7().Name
-					Plot.Legend.TLab(0).Width = GetSpinBox7().Value
+					Plot.Legend.TextLabels(0).Width = GetSpinBox7().Value
 				Case GetSpinBox43().Name
-					Plot.Legend.TLab(_groupIndexMap(GetCheckedList1().SelectedIndex + 1)).Width = GetSpinBox43().Value
+					Plot.Legend.TextLabels(_groupIndexMap(GetCheckedList1().SelectedIndex + 1)).Width = GetSpinBox43().Value
 				Case GetSpinBox6().Name
-					Plot.Legend.TLab(0).Length = GetSpinBox6().Value
+					Plot.Legend.TextLabels(0).Length = GetSpinBox6().Value
 				Case GetSpinBox5().Name
-					Plot.Legend.TLab(_groupIndexMap(GetCheckedList1().SelectedIndex + 1)).Length = GetSpinBox5().Value
+					Plot.Legend.TextLabels(_groupIndexMap(GetCheckedList1().SelectedIndex + 1)).Length = GetSpinBox5().Value
 				Case SpinBoxSlot37().Name
-					Plot.Legend.VLab(0).Width = SpinBoxSlot37().Value
+					Plot.Legend.ValueLabels2(0).Width = SpinBoxSlot37().Value
 				Case SpinBoxSlot26().Name
-					Plot.Legend.VLab(_vLabOrder(GetCheckedList3().SelectedIndex + 1)).Width = SpinBoxSlot26().Value
+					Plot.Legend.ValueLabels2(_vLabOrder(GetCheckedList3().SelectedIndex + 1)).Width = SpinBoxSlot26().Value
 				Case SpinBoxSlot39().Name
-					Plot.Legend.VLab(0).Length = SpinBoxSlot39().Value
+					Plot.Legend.ValueLabels2(0).Length = SpinBoxSlot39().Value
 				Case SpinBoxSlot25().Name
-					Plot.Legend.VLab(_vLabOrder(GetCheckedList3().SelectedIndex + 1)).Length = SpinBoxSlot25().Value
+					Plot.Legend.ValueLabels2(_vLabOrder(GetCheckedList3().SelectedIndex + 1)).Length = SpinBoxSlot25().Value
 				Case GetSpinBoxSlot25().Name
 					' The box slots do not follow margin index order (25→2, 24→3, 23→0, 22→1).
 					' Keep these pairings when editing.

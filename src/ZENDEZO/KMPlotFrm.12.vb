@@ -71,7 +71,7 @@ Partial Public NotInheritable Class KMPlotFrm
             ' The map is read at SelectedIndex + 1, so list position 0 reads entry 1, and no
             ' selection (-1) reads entry 0.
             Dim ID As Integer = _groupIndexMap(GetCheckedList1.SelectedIndex + 1)
-            Me.Plot.Legend.TLab(ID).LabelOrder = Me.GetComboBox62.SelectedIndex
+            Me.Plot.Legend.TextLabels(ID).LabelOrder = Me.GetComboBox62.SelectedIndex
 
         ElseIf CurName = GetComboBox27.Name Then  'Legend fill direction changed
             Me.Plot.Legend.EntryDirection = GetComboBox27.SelectedIndex

@@ -91,7 +91,7 @@ Partial Public NotInheritable Class KMPlotFrm
             ' This needs a selected row. With SelectedIndex -1, GetItemChecked throws
             ' ArgumentOutOfRangeException.
             Bl = GetCheckedList4().GetItemChecked(GetCheckedList4().SelectedIndex)
-            With Plot.Legend.GLab(P)
+            With Plot.Legend.GroupLabels(P)
                 If Not (Bl) Then
                     .Show = 0
                     PanelSlot10().Enabled = False
@@ -233,7 +233,7 @@ Partial Public NotInheritable Class KMPlotFrm
             ' ComboBoxNC at run time or the cast throws.
             ComboBoxSlot03(CType(TitleCombo, ComboBoxNC))
             LoopC = LoopG
-            With Plot.Legend.TLab(LoopC)
+            With Plot.Legend.TextLabels(LoopC)
                 If Not (Bl) Then
                     .Show = 0
                     PanelSlot09().Enabled = False
@@ -307,7 +307,7 @@ Partial Public NotInheritable Class KMPlotFrm
             ' indexes both GLab and GValues.
             LoopG = Plot.AtRiskTable.Table.GroupOrder(GetCheckedListBoxSlot07().SelectedIndex + 1)
             Bl = GetCheckedListBoxSlot07().GetItemChecked(GetCheckedListBoxSlot07().SelectedIndex)
-            With Plot.AtRiskTable.Table.GLab(LoopG)
+            With Plot.AtRiskTable.Table.GroupLabels(LoopG)
                 If Not (Bl) Then
                     .Show = 0
                     get_Panel82().Enabled = False
@@ -355,7 +355,7 @@ Partial Public NotInheritable Class KMPlotFrm
         LoopG = _vLabOrder(LoopC + 1)
 
         If LoopG <= Plot.Legend.NumVLab And LoopG > 0 Then
-            With Plot.Legend.VLab(LoopG)
+            With Plot.Legend.ValueLabels2(LoopG)
                 ' The panel follows the stored Show value, and this handler does not write the
                 ' check state into Show.
                 If .Show = 0 Then

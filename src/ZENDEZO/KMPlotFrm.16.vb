@@ -16,7 +16,7 @@ Partial Public NotInheritable Class KMPlotFrm
         ' Entries of zero or above NumSLab leave the controls unchanged.
         If coutnum <= Plot.Legend.NumSLab _
             And coutnum > 0 Then
-            With Plot.Legend.SLab(coutnum)
+            With Plot.Legend.SymbolLabels(coutnum)
                 If Not indexflag Then 'selected not to show
                     ' The checked state is written back into the plot, not only shown.
                     .Show = 0

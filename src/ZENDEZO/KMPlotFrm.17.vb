@@ -339,8 +339,8 @@ Partial Public NotInheritable Class KMPlotFrm
          End If
          ' GLab(0) holds the default width and length. GLab(1) below holds the settings of the
          ' first group shown in the list.
-         BindSpinBox(SpinBoxSlot51, Plot.AtRiskTable.Table.GLab(0).Width)
-         BindSpinBox(SpinBoxSlot36, Plot.AtRiskTable.Table.GLab(0).Length)
+         BindSpinBox(SpinBoxSlot51, Plot.AtRiskTable.Table.GroupLabels(0).Width)
+         BindSpinBox(SpinBoxSlot36, Plot.AtRiskTable.Table.GroupLabels(0).Length)
 
          ' Only plots with censor symbols get the line-symbol source combo. Its panel is enabled
          ' unless the source is LinearScale.
@@ -371,18 +371,18 @@ Partial Public NotInheritable Class KMPlotFrm
          BindButton(AtRiskGroupButton2)
 
          '   At Risk table group label custom label, font, layout, width and length
-         BindCheckBox(CheckBoxSlot03, TextBoxSlot02, Plot.AtRiskTable.Table.GLab(1).CustomLabel)
-         BindCheckBox(CheckBoxSlot05, ButtonSlot01, Plot.AtRiskTable.Table.GLab(1).CustomFont)
-         BindCheckBox(CheckBoxSlot04, AtRiskGroupLayoutButton, Plot.AtRiskTable.Table.GLab(1).CustomLayout)
+         BindCheckBox(CheckBoxSlot03, TextBoxSlot02, Plot.AtRiskTable.Table.GroupLabels(1).CustomLabel)
+         BindCheckBox(CheckBoxSlot05, ButtonSlot01, Plot.AtRiskTable.Table.GroupLabels(1).CustomFont)
+         BindCheckBox(CheckBoxSlot04, AtRiskGroupLayoutButton, Plot.AtRiskTable.Table.GroupLabels(1).CustomLayout)
          BindCheckBox(CheckBoxSlot15, AtRiskValueLayoutButton, Plot.AtRiskTable.GValues(1).CustomLayout)
-         BindCheckBox(AtRiskGroupWidthCheck, SpinBoxSlot29, Plot.AtRiskTable.Table.GLab(1).CustomWidth)
-         BindCheckBox(AtRiskGroupLengthCheck, SpinBoxSlot28, Plot.AtRiskTable.Table.GLab(1).CustomLength)
-         SetTextBoxValue(1, TextBoxSlot02, Plot.AtRiskTable.Table.GLab(1).TxT.Text)
+         BindCheckBox(AtRiskGroupWidthCheck, SpinBoxSlot29, Plot.AtRiskTable.Table.GroupLabels(1).CustomWidth)
+         BindCheckBox(AtRiskGroupLengthCheck, SpinBoxSlot28, Plot.AtRiskTable.Table.GroupLabels(1).CustomLength)
+         SetTextBoxValue(1, TextBoxSlot02, Plot.AtRiskTable.Table.GroupLabels(1).TxT.Text)
          BindButton(ButtonSlot01)
          BindButton(AtRiskGroupLayoutButton)
          BindButton(AtRiskValueLayoutButton)
-         BindSpinBox(SpinBoxSlot29, Plot.AtRiskTable.Table.GLab(1).Width)
-         BindSpinBox(SpinBoxSlot28, Plot.AtRiskTable.Table.GLab(1).Length)
+         BindSpinBox(SpinBoxSlot29, Plot.AtRiskTable.Table.GroupLabels(1).Width)
+         BindSpinBox(SpinBoxSlot28, Plot.AtRiskTable.Table.GroupLabels(1).Length)
       End If
 
       '==============================================================================
@@ -525,7 +525,7 @@ Partial Public NotInheritable Class KMPlotFrm
 
          ' GLab(0) holds the legend's default group-label length and width. GLab(1) below holds
          ' the first listed group.
-         BindSpinBox(LegendGroupLengthSpin, Plot.Legend.GLab(0).Length)
+         BindSpinBox(LegendGroupLengthSpin, Plot.Legend.GroupLabels(0).Length)
          legendWidthSourceItems = StringTable.ReadString(138879)
          BindComboBoxIndex(ComboBox24, legendWidthSourceItems, Plot.Legend.GLabWidthSource)
          ' Width source 0 disables Panel45, and any other value enables it.
@@ -534,7 +534,7 @@ Partial Public NotInheritable Class KMPlotFrm
          Else
             Panel45.Enabled = True
          End If
-         BindSpinBox(SpinBox46, Plot.Legend.GLab(0).Width)
+         BindSpinBox(SpinBox46, Plot.Legend.GroupLabels(0).Width)
 
          ' Same rule as the at-risk table: the source combo exists only with censor symbols, and
          ' LinearScale disables Panel4.
@@ -563,21 +563,21 @@ Partial Public NotInheritable Class KMPlotFrm
          BindButton(Button23)
 
          '    Legend group labels
-         BindCheckBox(CheckBox15, TextBox32, Plot.Legend.GLab(1).CustomLabel)
-         BindCheckBox(CheckBox24, ButtonSlot48, Plot.Legend.GLab(1).CustomFont)
-         BindCheckBox(CheckBox34, LegendGroupLayoutButton, Plot.Legend.GLab(1).CustomLayout)
-         BindCheckBox(CheckBox51, SpinBox50, Plot.Legend.GLab(1).CustomWidth)
-         BindCheckBox(CheckBox53, SpinBox52, Plot.Legend.GLab(1).CustomLength)
-         BindCheckBox(CheckBox13, Plot.Legend.GLab(1).NewColumn)
-         BindCheckBox(CheckBox5, LegendGroupVertSpaceSpin, Plot.Legend.GLab(1).ShowVertSpace)
-         BindCheckBox(CheckBox9, Panel5, Plot.Legend.GLab(1).CustomTitle)
-         SetTextBoxValue(1, TextBox32, Plot.Legend.GLab(1).TxT.Text)
+         BindCheckBox(CheckBox15, TextBox32, Plot.Legend.GroupLabels(1).CustomLabel)
+         BindCheckBox(CheckBox24, ButtonSlot48, Plot.Legend.GroupLabels(1).CustomFont)
+         BindCheckBox(CheckBox34, LegendGroupLayoutButton, Plot.Legend.GroupLabels(1).CustomLayout)
+         BindCheckBox(CheckBox51, SpinBox50, Plot.Legend.GroupLabels(1).CustomWidth)
+         BindCheckBox(CheckBox53, SpinBox52, Plot.Legend.GroupLabels(1).CustomLength)
+         BindCheckBox(CheckBox13, Plot.Legend.GroupLabels(1).NewColumn)
+         BindCheckBox(CheckBox5, LegendGroupVertSpaceSpin, Plot.Legend.GroupLabels(1).ShowVertSpace)
+         BindCheckBox(CheckBox9, Panel5, Plot.Legend.GroupLabels(1).CustomTitle)
+         SetTextBoxValue(1, TextBox32, Plot.Legend.GroupLabels(1).TxT.Text)
          BindButton(ButtonSlot48)
          BindButton(LegendGroupLayoutButton)
-         BindSpinBox(SpinBox50, Plot.Legend.GLab(1).Width)
-         BindSpinBox(SpinBox52, Plot.Legend.GLab(1).Length)
-         BindSpinBox(LegendGroupVertSpaceSpin, Plot.Legend.GLab(1).VerticalSpace)
-         SetTextBoxValue(1, TextBox22, Plot.Legend.GLab(1).Title.Text)
+         BindSpinBox(SpinBox50, Plot.Legend.GroupLabels(1).Width)
+         BindSpinBox(SpinBox52, Plot.Legend.GroupLabels(1).Length)
+         BindSpinBox(LegendGroupVertSpaceSpin, Plot.Legend.GroupLabels(1).VerticalSpace)
+         SetTextBoxValue(1, TextBox22, Plot.Legend.GroupLabels(1).Title.Text)
          BindButton(Button43)
          BindButton(Button33)
          BindButton(Button63)
@@ -595,9 +595,9 @@ Partial Public NotInheritable Class KMPlotFrm
             PanelSlot02.Enabled = True
          End If
          ' TLab(0) holds the defaults. TLab(1) holds the entry selected in CheckedList1.
-         BindSpinBox(TitleLabelDefaultWidthSpin, Plot.Legend.TLab(0).Width)
-         BindSpinBox(TitleLabelDefaultLengthSpin, Plot.Legend.TLab(0).Length)
-         BindComboBoxText(ComboBoxSlot03, "", Plot.Legend.TLab(1).TxT.Text)
+         BindSpinBox(TitleLabelDefaultWidthSpin, Plot.Legend.TextLabels(0).Width)
+         BindSpinBox(TitleLabelDefaultLengthSpin, Plot.Legend.TextLabels(0).Length)
+         BindComboBoxText(ComboBoxSlot03, "", Plot.Legend.TextLabels(1).TxT.Text)
 
          If Not _isLoaded Then
             AddHandler CheckedList1.SelectedIndexChanged, AddressOf RefreshLegendControls
@@ -612,23 +612,23 @@ Partial Public NotInheritable Class KMPlotFrm
             CheckedList1.SelectedIndex = 0
          End If
 
-         BindCheckBox(TitleLabelByGroupsCheck, Panel63, Plot.Legend.TLab(1).ShowByGroups)
+         BindCheckBox(TitleLabelByGroupsCheck, Panel63, Plot.Legend.TextLabels(1).ShowByGroups)
          labelOrderItems = StringTable.ReadString(224503)
-         BindComboBoxIndex(ComboBox62, labelOrderItems, Plot.Legend.TLab(1).LabelOrder)
-         SetTextBoxValue(1, TextBox12, Plot.Legend.TLab(1).CombiningText)
-         BindCheckBox(CheckBox55, Button83, Plot.Legend.TLab(1).CustomFont)
-         BindCheckBox(CheckBox45, Button75, Plot.Legend.TLab(1).CustomLayout)
-         BindCheckBox(CheckBox72, SpinBox43, Plot.Legend.TLab(1).CustomWidth)
-         BindCheckBox(CheckBox64, TitleLabelLengthSpin, Plot.Legend.TLab(1).CustomLength)
-         BindCheckBox(CheckBox44, Plot.Legend.TLab(1).NewColumn)
-         BindCheckBox(CheckBox62, SpinBox23, Plot.Legend.TLab(1).ShowVertSpace)
-         BindCheckBox(CheckBox102, Panel65, Plot.Legend.TLab(1).CustomTitle)
+         BindComboBoxIndex(ComboBox62, labelOrderItems, Plot.Legend.TextLabels(1).LabelOrder)
+         SetTextBoxValue(1, TextBox12, Plot.Legend.TextLabels(1).CombiningText)
+         BindCheckBox(CheckBox55, Button83, Plot.Legend.TextLabels(1).CustomFont)
+         BindCheckBox(CheckBox45, Button75, Plot.Legend.TextLabels(1).CustomLayout)
+         BindCheckBox(CheckBox72, SpinBox43, Plot.Legend.TextLabels(1).CustomWidth)
+         BindCheckBox(CheckBox64, TitleLabelLengthSpin, Plot.Legend.TextLabels(1).CustomLength)
+         BindCheckBox(CheckBox44, Plot.Legend.TextLabels(1).NewColumn)
+         BindCheckBox(CheckBox62, SpinBox23, Plot.Legend.TextLabels(1).ShowVertSpace)
+         BindCheckBox(CheckBox102, Panel65, Plot.Legend.TextLabels(1).CustomTitle)
          BindButton(Button83)
          BindButton(Button75)
-         BindSpinBox(SpinBox43, Plot.Legend.TLab(1).Width)
-         BindSpinBox(TitleLabelLengthSpin, Plot.Legend.TLab(1).Length)
-         BindSpinBox(SpinBox23, Plot.Legend.TLab(1).VerticalSpace)
-         SetTextBoxValue(1, TextBox3, Plot.Legend.TLab(1).Title.Text)
+         BindSpinBox(SpinBox43, Plot.Legend.TextLabels(1).Width)
+         BindSpinBox(TitleLabelLengthSpin, Plot.Legend.TextLabels(1).Length)
+         BindSpinBox(SpinBox23, Plot.Legend.TextLabels(1).VerticalSpace)
+         SetTextBoxValue(1, TextBox3, Plot.Legend.TextLabels(1).Title.Text)
          BindButton(TitleLabelOptionButton)
          BindButton(Button54)
          BindButton(ButtonSlot15)
@@ -643,8 +643,8 @@ Partial Public NotInheritable Class KMPlotFrm
          Else
             PanelSlot36.Enabled = True
          End If
-         BindSpinBox(SpinBoxSlot37, Plot.Legend.VLab(0).Width)
-         BindSpinBox(SpinBoxSlot39, Plot.Legend.VLab(0).Length)
+         BindSpinBox(SpinBoxSlot37, Plot.Legend.ValueLabels2(0).Width)
+         BindSpinBox(SpinBoxSlot39, Plot.Legend.ValueLabels2(0).Length)
 
          If Not _isLoaded Then
             AddHandler CheckedList3.SelectedIndexChanged, AddressOf OnVerticalLabelChecked
@@ -653,20 +653,20 @@ Partial Public NotInheritable Class KMPlotFrm
          ' The list is filled first. PanelSlot24 then starts disabled, whatever the data holds.
          PopulateVerticalLegendList(0)
          PanelSlot24.Enabled = False
-         SetTextBoxValue(1, TextBoxSlot54, Plot.Legend.VLab(1).TxT.Text)
-         BindCheckBox(CheckBoxSlot33, ButtonSlot28, Plot.Legend.VLab(1).CustomFont)
-         BindCheckBox(CheckBoxSlot32, ButtonSlot27, Plot.Legend.VLab(1).CustomLayout)
-         BindCheckBox(CheckBoxSlot31, SpinBoxSlot26, Plot.Legend.VLab(1).CustomWidth)
-         BindCheckBox(CheckBoxSlot30, SpinBoxSlot25, Plot.Legend.VLab(1).CustomLength)
-         BindCheckBox(CheckBox33, Plot.Legend.VLab(1).NewColumn)
-         BindCheckBox(CheckBox7, SpinBox33, Plot.Legend.VLab(1).ShowVertSpace)
-         BindCheckBox(CheckBox112, Panel73, Plot.Legend.VLab(1).CustomTitle)
+         SetTextBoxValue(1, TextBoxSlot54, Plot.Legend.ValueLabels2(1).TxT.Text)
+         BindCheckBox(CheckBoxSlot33, ButtonSlot28, Plot.Legend.ValueLabels2(1).CustomFont)
+         BindCheckBox(CheckBoxSlot32, ButtonSlot27, Plot.Legend.ValueLabels2(1).CustomLayout)
+         BindCheckBox(CheckBoxSlot31, SpinBoxSlot26, Plot.Legend.ValueLabels2(1).CustomWidth)
+         BindCheckBox(CheckBoxSlot30, SpinBoxSlot25, Plot.Legend.ValueLabels2(1).CustomLength)
+         BindCheckBox(CheckBox33, Plot.Legend.ValueLabels2(1).NewColumn)
+         BindCheckBox(CheckBox7, SpinBox33, Plot.Legend.ValueLabels2(1).ShowVertSpace)
+         BindCheckBox(CheckBox112, Panel73, Plot.Legend.ValueLabels2(1).CustomTitle)
          BindButton(ButtonSlot28)
          BindButton(ButtonSlot27)
-         BindSpinBox(SpinBoxSlot26, Plot.Legend.VLab(1).Width)
-         BindSpinBox(SpinBoxSlot25, Plot.Legend.VLab(1).Length)
-         BindSpinBox(SpinBox33, Plot.Legend.VLab(1).VerticalSpace)
-         SetTextBoxValue(1, TextBox4, Plot.Legend.VLab(1).Title.Text)
+         BindSpinBox(SpinBoxSlot26, Plot.Legend.ValueLabels2(1).Width)
+         BindSpinBox(SpinBoxSlot25, Plot.Legend.ValueLabels2(1).Length)
+         BindSpinBox(SpinBox33, Plot.Legend.ValueLabels2(1).VerticalSpace)
+         SetTextBoxValue(1, TextBox4, Plot.Legend.ValueLabels2(1).Title.Text)
          BindButton(Button82)
          BindButton(Button72)
          BindButton(ButtonSlot21)
@@ -679,7 +679,7 @@ Partial Public NotInheritable Class KMPlotFrm
          squareItems = StringTable.ReadString(60919)
          symbolSizeItems = StringTable.ReadString(139036)
          BindComboBoxIndex(ComboBox53, symbolSizeItems, Plot.Legend.SLabUseActualSymSize)
-         BindSpinBox(SymbolDefaultSizeSpin, Plot.Legend.SLab(0).SymbolSize)
+         BindSpinBox(SymbolDefaultSizeSpin, Plot.Legend.SymbolLabels(0).SymbolSize)
          BindComboBoxIndex(ComboBox43, squareItems, Plot.Legend.SLabDisplayAsSquares)
 
          If Not _isLoaded Then
@@ -691,18 +691,18 @@ Partial Public NotInheritable Class KMPlotFrm
          PopulateRefSymbolList(0)
          ApplyLegendSymbols()
          PanelSlot45.Enabled = False
-         SetTextBoxValue(1, TextBoxSlot55, Plot.Legend.SLab(1).TxT.Text)
-         BindCheckBox(CheckBoxSlot50, ButtonSlot47, Plot.Legend.SLab(1).CustomFont)
-         BindCheckBox(CheckBoxSlot49, ButtonSlot46, Plot.Legend.SLab(1).CustomLayout)
-         BindCheckBox(CheckBox63, Panel53, Plot.Legend.SLab(1).CustomSize)
-         BindCheckBox(CheckBox42, Plot.Legend.SLab(1).NewColumn)
-         BindCheckBox(CheckBox8, SymbolLabelVertSpaceSpin, Plot.Legend.SLab(1).ShowVertSpace)
-         BindCheckBox(CheckBox1, Panel83, Plot.Legend.SLab(1).CustomTitle)
+         SetTextBoxValue(1, TextBoxSlot55, Plot.Legend.SymbolLabels(1).TxT.Text)
+         BindCheckBox(CheckBoxSlot50, ButtonSlot47, Plot.Legend.SymbolLabels(1).CustomFont)
+         BindCheckBox(CheckBoxSlot49, ButtonSlot46, Plot.Legend.SymbolLabels(1).CustomLayout)
+         BindCheckBox(CheckBox63, Panel53, Plot.Legend.SymbolLabels(1).CustomSize)
+         BindCheckBox(CheckBox42, Plot.Legend.SymbolLabels(1).NewColumn)
+         BindCheckBox(CheckBox8, SymbolLabelVertSpaceSpin, Plot.Legend.SymbolLabels(1).ShowVertSpace)
+         BindCheckBox(CheckBox1, Panel83, Plot.Legend.SymbolLabels(1).CustomTitle)
          BindButton(ButtonSlot47)
          BindButton(ButtonSlot46)
-         BindSpinBox(SymbolLabelSizeSpin, Plot.Legend.SLab(1).SymbolSize)
-         BindSpinBox(SymbolLabelVertSpaceSpin, Plot.Legend.SLab(1).VerticalSpace)
-         SetTextBoxValue(1, TextBox1, Plot.Legend.SLab(1).Title.Text)
+         BindSpinBox(SymbolLabelSizeSpin, Plot.Legend.SymbolLabels(1).SymbolSize)
+         BindSpinBox(SymbolLabelVertSpaceSpin, Plot.Legend.SymbolLabels(1).VerticalSpace)
+         SetTextBoxValue(1, TextBox1, Plot.Legend.SymbolLabels(1).Title.Text)
          BindButton(Button106)
          BindButton(Button94)
       End If

@@ -101,7 +101,7 @@ Partial Public NotInheritable Class KMPlotFrm
             If Plot.Line(I).Active = 1 Then
                 Count = Count + 1
                 _vLabOrder(Count) = I
-                If Plot.Legend.VLab(I).Show = 0 Then
+                If Plot.Legend.ValueLabels2(I).Show = 0 Then
                     Dis = False
                 Else
                     Dis = True
@@ -114,12 +114,12 @@ Partial Public NotInheritable Class KMPlotFrm
         For I = Plot.NumLines + 1 To Plot.Legend.NumVLab
             Count = Count + 1
             _vLabOrder(Count) = I
-            If Plot.Legend.VLab(I).Show = 0 Then
+            If Plot.Legend.ValueLabels2(I).Show = 0 Then
                 Dis = False
             Else
                 Dis = True
             End If
-            GetCheckedList3.Items.Add(Plot.Legend.VLab(I).RefLineLabel, Dis)
+            GetCheckedList3.Items.Add(Plot.Legend.ValueLabels2(I).RefLineLabel, Dis)
         Next I
         If Count > 0 Then GetCheckedList3.SelectedIndex = 0
     End Sub
@@ -148,7 +148,7 @@ Partial Public NotInheritable Class KMPlotFrm
             ' the list position.
             RefLineName = StringTable.ReadString(62041) & Plot.Legend.GroupOrder(I).ToString
             Dis = True
-            If Plot.Legend.GLab(Plot.Legend.GroupOrder(I)).Show = 0 Then Dis = False
+            If Plot.Legend.GroupLabels(Plot.Legend.GroupOrder(I)).Show = 0 Then Dis = False
             GetCheckedList4.Items.Add(RefLineName, Dis)
         Next I
         ' RefLineNum is a 0-based list index and must be within the list.
@@ -164,7 +164,7 @@ Partial Public NotInheritable Class KMPlotFrm
             ' number.
             RefLineName = StringTable.ReadString(62041) & Plot.AtRiskTable.Table.GroupOrder(I).ToString
             Dis = True
-            If Plot.AtRiskTable.Table.GLab(Plot.AtRiskTable.Table.GroupOrder(I)).Show = 0 Then Dis = False
+            If Plot.AtRiskTable.Table.GroupLabels(Plot.AtRiskTable.Table.GroupOrder(I)).Show = 0 Then Dis = False
             GetCheckedListBoxSlot07.Items.Add(RefLineName, Dis)
         Next I
         GetCheckedListBoxSlot07.SelectedIndex = LineNum
@@ -209,7 +209,7 @@ Partial Public NotInheritable Class KMPlotFrm
                 _intArrayB(Count) = I
                 ' The checked state comes from the legend's SLab, not from the Ref's Active flag,
                 ' which only decides whether the item is listed.
-                If Plot.Legend.SLab(I).Show = 0 Then
+                If Plot.Legend.SymbolLabels(I).Show = 0 Then
                     Dis = False
                 Else
                     Dis = True

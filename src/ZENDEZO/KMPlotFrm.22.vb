@@ -293,7 +293,7 @@ Partial Public NotInheritable Class KMPlotFrm
             _groupIndexMap(LoopCounter) = 1
             ' Legend.TLab is indexed by the line code, not the list position. The item is checked
             ' when Show is nonzero.
-            If Plot.Legend.TLab(_groupIndexMap(LoopCounter)).Show = 0 Then
+            If Plot.Legend.TextLabels(_groupIndexMap(LoopCounter)).Show = 0 Then
                 TextFound = False
             Else
                 TextFound = True
@@ -304,7 +304,7 @@ Partial Public NotInheritable Class KMPlotFrm
             If Plot.PlotLines(2).PlotLine.Active Then
                 LoopCounter += 1
                 _groupIndexMap(LoopCounter) = 2
-                If Plot.Legend.TLab(_groupIndexMap(LoopCounter)).Show = 0 Then
+                If Plot.Legend.TextLabels(_groupIndexMap(LoopCounter)).Show = 0 Then
                     TextFound = False
                 Else
                     TextFound = True
@@ -314,7 +314,7 @@ Partial Public NotInheritable Class KMPlotFrm
             If Plot.PlotLines(2).CLLine.Active Then
                 LoopCounter += 1
                 _groupIndexMap(LoopCounter) = 3
-                If Plot.Legend.TLab(_groupIndexMap(LoopCounter)).Show = 0 Then
+                If Plot.Legend.TextLabels(_groupIndexMap(LoopCounter)).Show = 0 Then
                     TextFound = False
                 Else
                     TextFound = True
@@ -363,7 +363,7 @@ Partial Public NotInheritable Class KMPlotFrm
         ' The legend gets one symbol label per extra reference. Preserve keeps existing labels,
         ' and NumRefs becomes the upper bound of SLab.
         Plot.Legend.NumSLab = Plot.ExtraSymbols.NumRefs
-        ReDim Preserve Plot.Legend.SLab(Plot.ExtraSymbols.NumRefs)
+        ReDim Preserve Plot.Legend.SymbolLabels(Plot.ExtraSymbols.NumRefs)
         Call PopulateRefSymbolList(LineNumber)
     End Sub
 

@@ -16,14 +16,14 @@ Partial Public NotInheritable Class KMPlotFrm
         Dim IVar As String
 
         For I = 0 To Plot.Legend.NumVLab
-            LegendGroup(I) = CType(Plot.Legend.VLab(I).Clone, Reporting.LegendStructures.LegendGroupType)
+            LegendGroup(I) = CType(Plot.Legend.ValueLabels2(I).Clone, Reporting.LegendStructures.LegendGroupType)
         Next I
         Plot.Legend.NumVLab = Plot.NumLines + Plot.NumExtraLines
-        ReDim Plot.Legend.VLab(Plot.Legend.NumVLab)
+        ReDim Plot.Legend.ValueLabels2(Plot.Legend.NumVLab)
         ' Entries 0 to NumLines are copied back by position, so the old legend must have at least
         ' NumLines + 1 entries or LegendGroup(I) is out of range.
         For I = 0 To Plot.NumLines
-            Plot.Legend.VLab(I) = CType(LegendGroup(I).Clone, Reporting.LegendStructures.LegendGroupType)
+            Plot.Legend.ValueLabels2(I) = CType(LegendGroup(I).Clone, Reporting.LegendStructures.LegendGroupType)
 
         Next I
         J1 = Plot.NumLines
@@ -44,10 +44,10 @@ Partial Public NotInheritable Class KMPlotFrm
             ' search starts at NumLines + 1.
             If IndLab > 0 Then
                 ' Label has already been defined
-                Plot.Legend.VLab(J1) = CType(LegendGroup(IndLab).Clone, Reporting.LegendStructures.LegendGroupType)
+                Plot.Legend.ValueLabels2(J1) = CType(LegendGroup(IndLab).Clone, Reporting.LegendStructures.LegendGroupType)
             Else
                 ' Define the label
-                With Plot.Legend.VLab(J1)
+                With Plot.Legend.ValueLabels2(J1)
                     .TxT.SetText(1, IVar)
                     .TxT.SetCountLines(1)
                     .Title.SetText(1, Reporting.StringTable.ReadString(50523))

@@ -30,7 +30,7 @@ Partial Public NotInheritable Class KMPlotFrm
                     ' The list index is shifted by one before the map lookup, e.g. selected row 2
                     ' reads _groupIndexMap(3). With no row selected, SelectedIndex is -1 and entry
                     ' 0 is read.
-                    Plot.Legend.TLab(_groupIndexMap(GetCheckedList1().SelectedIndex + 1)).TxT.Text = ComboBoxSlot03().Text
+                    Plot.Legend.TextLabels(_groupIndexMap(GetCheckedList1().SelectedIndex + 1)).TxT.Text = ComboBoxSlot03().Text
                 Case GetComboBox08().Name
                     Plot.Axis(0).Label.Text = GetComboBox08().Text
                 Case GetComboBox22().Name

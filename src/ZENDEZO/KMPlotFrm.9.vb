@@ -20,7 +20,7 @@ Partial Public NotInheritable Class KMPlotFrm
                 ' List rows are 0-based while the plot arrays start at 1, hence e.Index + 1;
                 ' GroupOrder then turns the display row into the group slot, so list order can
                 ' differ from storage order.
-                With Plot.Legend.GLab(Plot.Legend.GroupOrder(e.Index + 1))
+                With Plot.Legend.GroupLabels(Plot.Legend.GroupOrder(e.Index + 1))
                     If e.NewValue = CheckState.Unchecked Then
                         .Show = 0
                         ' The panel's Enabled state follows the Show flag, so a hidden group's
@@ -33,7 +33,7 @@ Partial Public NotInheritable Class KMPlotFrm
                 End With
                 StartBackgroundRedraw()
             Case GetCheckedListBoxSlot07.Name
-                With Plot.AtRiskTable.Table.GLab(Plot.AtRiskTable.Table.GroupOrder(e.Index + 1))
+                With Plot.AtRiskTable.Table.GroupLabels(Plot.AtRiskTable.Table.GroupOrder(e.Index + 1))
                     If e.NewValue = CheckState.Unchecked Then
                         .Show = 0
                         get_Panel82.Enabled = False
@@ -48,7 +48,7 @@ Partial Public NotInheritable Class KMPlotFrm
                 ' 1..NumTLab, such as 0, changes nothing and skips the redraw.
                 IDX = _groupIndexMap(e.Index + 1)
                 If IDX <= Plot.Legend.NumTLab And IDX > 0 Then
-                    With Plot.Legend.TLab(IDX)
+                    With Plot.Legend.TextLabels(IDX)
                         If e.NewValue = CheckState.Unchecked Then
                             .Show = 0
                             PanelSlot09.Enabled = False
@@ -64,7 +64,7 @@ Partial Public NotInheritable Class KMPlotFrm
             Case GetCheckedList3.Name
                 IDX = _vLabOrder(e.Index + 1)
                 If IDX <= Plot.Legend.NumVLab And IDX > 0 Then
-                    With Plot.Legend.VLab(IDX)
+                    With Plot.Legend.ValueLabels2(IDX)
                         If e.NewValue = CheckState.Unchecked Then
                             .Show = 0
                             PanelSlot24.Enabled = False
@@ -78,7 +78,7 @@ Partial Public NotInheritable Class KMPlotFrm
             Case GetCheckedList2.Name
                 IDX = _intArrayB(e.Index + 1)
                 If IDX <= Plot.Legend.NumSLab And IDX > 0 Then
-                    With Plot.Legend.SLab(IDX)
+                    With Plot.Legend.SymbolLabels(IDX)
                         If e.NewValue = CheckState.Unchecked Then
                             .Show = 0
                             PanelSlot45.Enabled = False
@@ -204,30 +204,30 @@ Partial Public NotInheritable Class KMPlotFrm
                 ' Title and label boxes for groups go through GroupOrder, the same mapping the
                 ' check handler uses, so both edit the same group.
                 group = Plot.Legend.GroupOrder(GetCheckedList4.SelectedIndex + 1)
-                Plot.Legend.GLab(group).TxT.Text = GetTextBox32.Text
+                Plot.Legend.GroupLabels(group).TxT.Text = GetTextBox32.Text
             Case GetTextBox12.Name
-                Plot.Legend.TLab(_groupIndexMap(GetCheckedList1.SelectedIndex + 1)).CombiningText = GetTextBox12.Text
+                Plot.Legend.TextLabels(_groupIndexMap(GetCheckedList1.SelectedIndex + 1)).CombiningText = GetTextBox12.Text
             Case TextBoxSlot54.Name
-                Plot.Legend.VLab(_vLabOrder(GetCheckedList3.SelectedIndex + 1)).TxT.Text = TextBoxSlot54.Text
+                Plot.Legend.ValueLabels2(_vLabOrder(GetCheckedList3.SelectedIndex + 1)).TxT.Text = TextBoxSlot54.Text
             Case TextBoxSlot55.Name
-                Plot.Legend.SLab(_intArrayB(GetCheckedList2.SelectedIndex + 1)).TxT.Text = TextBoxSlot55.Text
+                Plot.Legend.SymbolLabels(_intArrayB(GetCheckedList2.SelectedIndex + 1)).TxT.Text = TextBoxSlot55.Text
                 '******* Title/headers
             Case GetTextBox22.Name
                 group = Plot.Legend.GroupOrder(GetCheckedList4.SelectedIndex + 1)
-                Plot.Legend.GLab(group).Title.Text = GetTextBox22.Text
+                Plot.Legend.GroupLabels(group).Title.Text = GetTextBox22.Text
             Case GetTextBox3.Name '******* Title
-                Plot.Legend.TLab(_groupIndexMap(GetCheckedList1.SelectedIndex + 1)).Title.Text = GetTextBox3.Text
+                Plot.Legend.TextLabels(_groupIndexMap(GetCheckedList1.SelectedIndex + 1)).Title.Text = GetTextBox3.Text
             Case GetTextBox4.Name
-                Plot.Legend.VLab(_vLabOrder(GetCheckedList3.SelectedIndex + 1)).Title.Text = GetTextBox4.Text
+                Plot.Legend.ValueLabels2(_vLabOrder(GetCheckedList3.SelectedIndex + 1)).Title.Text = GetTextBox4.Text
             Case TextBox1.Name
-                Plot.Legend.SLab(_intArrayB(GetCheckedList2.SelectedIndex + 1)).Title.Text = TextBox1.Text
+                Plot.Legend.SymbolLabels(_intArrayB(GetCheckedList2.SelectedIndex + 1)).Title.Text = TextBox1.Text
             Case GetTextBox27.Name
                 Plot.YRefValsLabs.RefVals(GetCheckedListBox31.SelectedIndex + 1).RefValTxt.Text = GetTextBox27.Text
             Case GetTextBox36.Name
                 Plot.XRefValsLabs.RefVals(GetCheckedListBox40.SelectedIndex + 1).RefValTxt.Text = GetTextBox36.Text
             Case GetTextBoxSlot02.Name
                 Dim group2 As Integer = Plot.AtRiskTable.Table.GroupOrder(GetCheckedListBoxSlot07.SelectedIndex + 1)
-                Plot.AtRiskTable.Table.GLab(group2).TxT.Text = GetTextBoxSlot02.Text
+                Plot.AtRiskTable.Table.GroupLabels(group2).TxT.Text = GetTextBoxSlot02.Text
 
             ' Any other box refreshes the legend group list for the selected group instead of
             ' writing a value.

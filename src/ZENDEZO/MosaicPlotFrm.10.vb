@@ -178,7 +178,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
         Dim nm As String = ds.Name
         If nm = GetCheckedListBox2().Name Then
             With MosaicPlot.Legend
-                Dim t() As LegendStructures.LegendGroupType = .GLab
+                Dim t() As LegendStructures.LegendGroupType = .GroupLabels
                 Dim ts() As Int32 = .GroupOrder
                 ' ItemCheck is raised before the list's check state changes, so the new state must
                 ' be read from e.NewValue. Any state other than Unchecked, including
@@ -205,7 +205,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
             N = _rowOrder(e.Index + 1)
             With MosaicPlot.Legend
                 If N <= .NumVLab And N > 0 Then
-                    Dim t() As LegendStructures.LegendGroupType = .VLab
+                    Dim t() As LegendStructures.LegendGroupType = .ValueLabels2
                     Select Case e.NewValue
                         Case CheckState.Unchecked
                             t(N).Show = 0
@@ -223,7 +223,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
             N = _sLabIndexMap(e.Index + 1)
             With MosaicPlot.Legend
                 If N <= .NumSLab And N > 0 Then
-                    Dim t() As LegendStructures.LegendGroupType = .SLab
+                    Dim t() As LegendStructures.LegendGroupType = .SymbolLabels
                     Select Case e.NewValue
                         Case CheckState.Unchecked
                             t(N).Show = 0

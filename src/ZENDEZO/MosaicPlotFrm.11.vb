@@ -57,20 +57,20 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 ' The legend list follows GroupOrder, so list row 0 edits GLab(GroupOrder(1)), not
                 ' GLab(1).
                 k1 = MosaicPlot.Legend.GroupOrder(GetCheckedListBox2().SelectedIndex + 1)
-                MosaicPlot.Legend.GLab(k1).TxT.Text = CType(GetTextBox46(), TextBox).Text
+                MosaicPlot.Legend.GroupLabels(k1).TxT.Text = CType(GetTextBox46(), TextBox).Text
             Case CType(GetMinValueTextBox(), Control).Name
                 ' Value labels are reached through _rowOrder instead of GroupOrder.
-                MosaicPlot.Legend.VLab(_rowOrder(GetCheckedListBox1().SelectedIndex + 1)).TxT.Text = CType(GetMinValueTextBox(), TextBox).Text
+                MosaicPlot.Legend.ValueLabels2(_rowOrder(GetCheckedListBox1().SelectedIndex + 1)).TxT.Text = CType(GetMinValueTextBox(), TextBox).Text
             Case CType(GetTextBox20(), Control).Name
                 ' S labels are reached through _sLabIndexMap.
-                MosaicPlot.Legend.SLab(_sLabIndexMap(GetCheckedListBox28().SelectedIndex + 1)).TxT.Text = CType(GetTextBox20(), TextBox).Text
+                MosaicPlot.Legend.SymbolLabels(_sLabIndexMap(GetCheckedListBox28().SelectedIndex + 1)).TxT.Text = CType(GetTextBox20(), TextBox).Text
             Case CType(GetTextBox1(), Control).Name
                 k2 = MosaicPlot.Legend.GroupOrder(GetCheckedListBox2().SelectedIndex + 1)
-                MosaicPlot.Legend.GLab(k2).Title.Text = CType(GetTextBox1(), TextBox).Text
+                MosaicPlot.Legend.GroupLabels(k2).Title.Text = CType(GetTextBox1(), TextBox).Text
             Case CType(GetTitleTextBox(), Control).Name
-                MosaicPlot.Legend.VLab(_rowOrder(GetCheckedListBox1().SelectedIndex + 1)).Title.Text = CType(GetTitleTextBox(), TextBox).Text
+                MosaicPlot.Legend.ValueLabels2(_rowOrder(GetCheckedListBox1().SelectedIndex + 1)).Title.Text = CType(GetTitleTextBox(), TextBox).Text
             Case CType(GetTextBox4(), Control).Name
-                MosaicPlot.Legend.SLab(_sLabIndexMap(GetCheckedListBox28().SelectedIndex + 1)).Title.Text = CType(GetTextBox4(), TextBox).Text
+                MosaicPlot.Legend.SymbolLabels(_sLabIndexMap(GetCheckedListBox28().SelectedIndex + 1)).Title.Text = CType(GetTextBox4(), TextBox).Text
 
             ' Any other sender writes no value and only reloads the items of the selected group.
             Case Else

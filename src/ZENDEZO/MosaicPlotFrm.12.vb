@@ -78,34 +78,34 @@ Partial Public NotInheritable Class MosaicPlotFrm
             Case GetSpinBox8().Name
                 ' Entry 0 of SLab, GLab and VLab is set by its own spin box. The selected-item
                 ' boxes below reach entries from 1 up through a lookup.
-                MosaicPlot.Legend.SLab(0).SymbolSize = GetSpinBox8().Value
+                MosaicPlot.Legend.SymbolLabels(0).SymbolSize = GetSpinBox8().Value
             Case GetSpinBox14().Name
                 ' _sLabIndexMap turns the list position into an SLab index, so list order and SLab
                 ' order may differ.
-                MosaicPlot.Legend.SLab(_sLabIndexMap(GetCheckedListBox28().SelectedIndex + 1)).SymbolSize = GetSpinBox14().Value
+                MosaicPlot.Legend.SymbolLabels(_sLabIndexMap(GetCheckedListBox28().SelectedIndex + 1)).SymbolSize = GetSpinBox14().Value
             Case GetSpinBox13().Name
-                MosaicPlot.Legend.GLab(0).SymbolSize = GetSpinBox13().Value
+                MosaicPlot.Legend.GroupLabels(0).SymbolSize = GetSpinBox13().Value
             Case GetSpinBox35().Name
                 ' GroupOrder maps the displayed list position to the GLab entry to change.
                 iRow = MosaicPlot.Legend.GroupOrder(GetCheckedListBox2().SelectedIndex + 1)
-                MosaicPlot.Legend.GLab(iRow).SymbolSize = GetSpinBox35().Value
+                MosaicPlot.Legend.GroupLabels(iRow).SymbolSize = GetSpinBox35().Value
             Case GetSpinBox10().Name
                 iRow = MosaicPlot.Legend.GroupOrder(GetCheckedListBox2().SelectedIndex + 1)
-                MosaicPlot.Legend.GLab(iRow).VerticalSpace = GetSpinBox10().Value
+                MosaicPlot.Legend.GroupLabels(iRow).VerticalSpace = GetSpinBox10().Value
             Case GetWidthSpinBox().Name
                 ' _rowOrder maps CheckedListBox1's position to the VLab entry, as in the Width and
                 ' Length cases.
-                MosaicPlot.Legend.VLab(_rowOrder(GetCheckedListBox1().SelectedIndex + 1)).VerticalSpace = GetWidthSpinBox().Value
+                MosaicPlot.Legend.ValueLabels2(_rowOrder(GetCheckedListBox1().SelectedIndex + 1)).VerticalSpace = GetWidthSpinBox().Value
             Case GetOpacitySpinBox().Name
-                MosaicPlot.Legend.SLab(_sLabIndexMap(GetCheckedListBox28().SelectedIndex + 1)).VerticalSpace = GetOpacitySpinBox().Value
+                MosaicPlot.Legend.SymbolLabels(_sLabIndexMap(GetCheckedListBox28().SelectedIndex + 1)).VerticalSpace = GetOpacitySpinBox().Value
             Case GetSpinBox22().Name
-                MosaicPlot.Legend.VLab(0).Width = GetSpinBox22().Value
+                MosaicPlot.Legend.ValueLabels2(0).Width = GetSpinBox22().Value
             Case GetGapSpinBox().Name
-                MosaicPlot.Legend.VLab(_rowOrder(GetCheckedListBox1().SelectedIndex + 1)).Width = GetGapSpinBox().Value
+                MosaicPlot.Legend.ValueLabels2(_rowOrder(GetCheckedListBox1().SelectedIndex + 1)).Width = GetGapSpinBox().Value
             Case GetSpinBox3().Name
-                MosaicPlot.Legend.VLab(0).Length = GetSpinBox3().Value
+                MosaicPlot.Legend.ValueLabels2(0).Length = GetSpinBox3().Value
             Case GetHeightSpinBox().Name
-                MosaicPlot.Legend.VLab(_rowOrder(GetCheckedListBox1().SelectedIndex + 1)).Length = GetHeightSpinBox().Value
+                MosaicPlot.Legend.ValueLabels2(_rowOrder(GetCheckedListBox1().SelectedIndex + 1)).Length = GetHeightSpinBox().Value
 
             Case GetSpinBox15().Name
                 MosaicPlot.PD.Margin(2) = GetSpinBox15().Value

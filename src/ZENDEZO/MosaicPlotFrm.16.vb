@@ -15,7 +15,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
         ' is the GLab index, which can differ from the row.
         Dim index As Integer = MosaicPlot.Legend.GroupOrder(GetCheckedListBox2().SelectedIndex + 1)
         isChecked = GetCheckedListBox2().GetItemChecked(GetCheckedListBox2().SelectedIndex)
-        With MosaicPlot.Legend.GLab(index)
+        With MosaicPlot.Legend.GroupLabels(index)
             ' Show is stored as 0 or 1, and the detail panel is enabled only for a checked item.
             If (isChecked = False) Then
                 .Show = 0
@@ -127,7 +127,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
         ' above NumVLab are skipped, so nothing in the panel changes for them.
         Dim labIndex As Integer = _rowOrder(index + 1)
         If (labIndex <= MosaicPlot.Legend.NumVLab And labIndex > 0) Then
-            With MosaicPlot.Legend.VLab(labIndex)
+            With MosaicPlot.Legend.ValueLabels2(labIndex)
                 If (isChecked = False) Then
                     .Show = 0
                     GetControlsPanel().Enabled = False
@@ -187,7 +187,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
         ' accepted.
         Dim labIndex As Integer = _sLabIndexMap(index + 1)
         If (labIndex <= MosaicPlot.Legend.NumSLab And labIndex > 0) Then
-            With MosaicPlot.Legend.SLab(labIndex)
+            With MosaicPlot.Legend.SymbolLabels(labIndex)
                 If (isChecked = False) Then
                     .Show = 0
                     GetStatusPanel().Enabled = False

@@ -250,21 +250,21 @@ Partial Public NotInheritable Class MosaicPlotFrm
         Call BindButton(BrowseButton)
 
         ' The per-entry edit controls read GLab(1). Only SpinBox13, just below, reads GLab(0).
-        Call BindCheckBox(CheckBox53, TextBox46, MosaicPlot.Legend.GLab(1).CustomLabel)
-        Call BindCheckBox(CheckBox54, Button17, MosaicPlot.Legend.GLab(1).CustomFont)
-        Call BindCheckBox(CheckBox55, Button48, MosaicPlot.Legend.GLab(1).CustomLayout)
-        Call BindCheckBox(CheckBox12, Panel24, MosaicPlot.Legend.GLab(1).CustomSize)
-        Call BindCheckBox(CheckBox3, MosaicPlot.Legend.GLab(1).NewColumn)
-        Call BindCheckBox(CheckBox6, SpinBox10, MosaicPlot.Legend.GLab(1).ShowVertSpace)
-        Call BindCheckBox(CheckBox13, Panel7, MosaicPlot.Legend.GLab(1).CustomTitle)
+        Call BindCheckBox(CheckBox53, TextBox46, MosaicPlot.Legend.GroupLabels(1).CustomLabel)
+        Call BindCheckBox(CheckBox54, Button17, MosaicPlot.Legend.GroupLabels(1).CustomFont)
+        Call BindCheckBox(CheckBox55, Button48, MosaicPlot.Legend.GroupLabels(1).CustomLayout)
+        Call BindCheckBox(CheckBox12, Panel24, MosaicPlot.Legend.GroupLabels(1).CustomSize)
+        Call BindCheckBox(CheckBox3, MosaicPlot.Legend.GroupLabels(1).NewColumn)
+        Call BindCheckBox(CheckBox6, SpinBox10, MosaicPlot.Legend.GroupLabels(1).ShowVertSpace)
+        Call BindCheckBox(CheckBox13, Panel7, MosaicPlot.Legend.GroupLabels(1).CustomTitle)
 
-        Call SetTextBoxValue(1, TextBox46, MosaicPlot.Legend.GLab(1).TxT.Text)
+        Call SetTextBoxValue(1, TextBox46, MosaicPlot.Legend.GroupLabels(1).TxT.Text)
         Call BindButton(Button17)
         Call BindButton(Button48)
-        Call BindSpinBoxInt(SpinBox13, MosaicPlot.Legend.GLab(0).SymbolSize)
-        Call BindSpinBoxInt(SpinBox35, MosaicPlot.Legend.GLab(1).SymbolSize)
-        Call BindSpinBoxInt(SpinBox10, MosaicPlot.Legend.GLab(1).VerticalSpace)
-        Call SetTextBoxValue(1, TextBox1, MosaicPlot.Legend.GLab(1).Title.Text)
+        Call BindSpinBoxInt(SpinBox13, MosaicPlot.Legend.GroupLabels(0).SymbolSize)
+        Call BindSpinBoxInt(SpinBox35, MosaicPlot.Legend.GroupLabels(1).SymbolSize)
+        Call BindSpinBoxInt(SpinBox10, MosaicPlot.Legend.GroupLabels(1).VerticalSpace)
+        Call SetTextBoxValue(1, TextBox1, MosaicPlot.Legend.GroupLabels(1).Title.Text)
 
         Call BindButton(Button2)
         Call BindButton(Button14)
@@ -285,8 +285,8 @@ Partial Public NotInheritable Class MosaicPlotFrm
 
         ' Width and length here come from VLab(0). The matching per-entry controls further down
         ' read VLab(1).
-        Call BindSpinBoxInt(SpinBox22, MosaicPlot.Legend.VLab(0).Width)
-        Call BindSpinBoxInt(SpinBox3, MosaicPlot.Legend.VLab(0).Length)
+        Call BindSpinBoxInt(SpinBox22, MosaicPlot.Legend.ValueLabels2(0).Width)
+        Call BindSpinBoxInt(SpinBox3, MosaicPlot.Legend.ValueLabels2(0).Length)
 
         ' Attached before LoadLegendItems(0) fills CheckedListBox1.
         If Not _eventsEnabled Then
@@ -299,20 +299,20 @@ Partial Public NotInheritable Class MosaicPlotFrm
         ' Set disabled without reading any setting.
         ControlsPanel.Enabled = False
 
-        Call SetTextBoxValue(1, MinValueTextBox, MosaicPlot.Legend.VLab(1).TxT.Text)
-        Call BindCheckBox(FillCheckBox, LoadButton, MosaicPlot.Legend.VLab(1).CustomFont)
-        Call BindCheckBox(BorderCheckBox, SaveButton, MosaicPlot.Legend.VLab(1).CustomLayout)
-        Call BindCheckBox(ShadeCheckBox, GapSpinBox, MosaicPlot.Legend.VLab(1).CustomWidth)
-        Call BindCheckBox(NormalizeCheckBox, HeightSpinBox, MosaicPlot.Legend.VLab(1).CustomLength)
-        Call BindCheckBox(LabelCheckBox, MosaicPlot.Legend.VLab(1).NewColumn)
-        Call BindCheckBox(OutlineCheckBox, WidthSpinBox, MosaicPlot.Legend.VLab(1).ShowVertSpace)
-        Call BindCheckBox(SmoothCheckBox, ToolbarPanel, MosaicPlot.Legend.VLab(1).CustomTitle)
+        Call SetTextBoxValue(1, MinValueTextBox, MosaicPlot.Legend.ValueLabels2(1).TxT.Text)
+        Call BindCheckBox(FillCheckBox, LoadButton, MosaicPlot.Legend.ValueLabels2(1).CustomFont)
+        Call BindCheckBox(BorderCheckBox, SaveButton, MosaicPlot.Legend.ValueLabels2(1).CustomLayout)
+        Call BindCheckBox(ShadeCheckBox, GapSpinBox, MosaicPlot.Legend.ValueLabels2(1).CustomWidth)
+        Call BindCheckBox(NormalizeCheckBox, HeightSpinBox, MosaicPlot.Legend.ValueLabels2(1).CustomLength)
+        Call BindCheckBox(LabelCheckBox, MosaicPlot.Legend.ValueLabels2(1).NewColumn)
+        Call BindCheckBox(OutlineCheckBox, WidthSpinBox, MosaicPlot.Legend.ValueLabels2(1).ShowVertSpace)
+        Call BindCheckBox(SmoothCheckBox, ToolbarPanel, MosaicPlot.Legend.ValueLabels2(1).CustomTitle)
         Call BindButton(LoadButton)
         Call BindButton(SaveButton)
-        Call BindSpinBoxInt(GapSpinBox, MosaicPlot.Legend.VLab(1).Width)
-        Call BindSpinBoxInt(HeightSpinBox, MosaicPlot.Legend.VLab(1).Length)
-        Call BindSpinBoxInt(WidthSpinBox, MosaicPlot.Legend.VLab(1).VerticalSpace)
-        Call SetTextBoxValue(1, TitleTextBox, MosaicPlot.Legend.VLab(1).Title.Text)
+        Call BindSpinBoxInt(GapSpinBox, MosaicPlot.Legend.ValueLabels2(1).Width)
+        Call BindSpinBoxInt(HeightSpinBox, MosaicPlot.Legend.ValueLabels2(1).Length)
+        Call BindSpinBoxInt(WidthSpinBox, MosaicPlot.Legend.ValueLabels2(1).VerticalSpace)
+        Call SetTextBoxValue(1, TitleTextBox, MosaicPlot.Legend.ValueLabels2(1).Title.Text)
 
         Call BindButton(DefaultsButton)
         Call BindButton(RefreshButton)
@@ -322,7 +322,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
         Call BindComboBoxIndex(ComboBox5, symSizeText, MosaicPlot.Legend.SLabUseActualSymSize)
 
         ' SymbolSize here comes from SLab(0). The per-entry controls below read SLab(1).
-        Call BindSpinBoxInt(SpinBox8, MosaicPlot.Legend.SLab(0).SymbolSize)
+        Call BindSpinBoxInt(SpinBox8, MosaicPlot.Legend.SymbolLabels(0).SymbolSize)
 
         squaresText = StringTable.ReadString(60919)
         Call BindComboBoxIndex(ComboBox42, squaresText, MosaicPlot.Legend.SLabDisplayAsSquares)
@@ -341,18 +341,18 @@ Partial Public NotInheritable Class MosaicPlotFrm
         ' Set disabled without reading any setting.
         StatusPanel.Enabled = False
 
-        Call SetTextBoxValue(1, TextBox20, MosaicPlot.Legend.SLab(1).TxT.Text)
-        Call BindCheckBox(CheckBox26, AuxButton, MosaicPlot.Legend.SLab(1).CustomFont)
-        Call BindCheckBox(CheckBox24, ExtraButton, MosaicPlot.Legend.SLab(1).CustomLayout)
-        Call BindCheckBox(CheckBox182, Panel122, MosaicPlot.Legend.SLab(1).CustomSize)
-        Call BindCheckBox(CheckBox10, MosaicPlot.Legend.SLab(1).NewColumn)
-        Call BindCheckBox(CheckBox8, OpacitySpinBox, MosaicPlot.Legend.SLab(1).ShowVertSpace)
-        Call BindCheckBox(CheckBox63, FilterPanel, MosaicPlot.Legend.SLab(1).CustomTitle)
+        Call SetTextBoxValue(1, TextBox20, MosaicPlot.Legend.SymbolLabels(1).TxT.Text)
+        Call BindCheckBox(CheckBox26, AuxButton, MosaicPlot.Legend.SymbolLabels(1).CustomFont)
+        Call BindCheckBox(CheckBox24, ExtraButton, MosaicPlot.Legend.SymbolLabels(1).CustomLayout)
+        Call BindCheckBox(CheckBox182, Panel122, MosaicPlot.Legend.SymbolLabels(1).CustomSize)
+        Call BindCheckBox(CheckBox10, MosaicPlot.Legend.SymbolLabels(1).NewColumn)
+        Call BindCheckBox(CheckBox8, OpacitySpinBox, MosaicPlot.Legend.SymbolLabels(1).ShowVertSpace)
+        Call BindCheckBox(CheckBox63, FilterPanel, MosaicPlot.Legend.SymbolLabels(1).CustomTitle)
         Call BindButton(AuxButton)
         Call BindButton(ExtraButton)
-        Call BindSpinBoxInt(SpinBox14, MosaicPlot.Legend.SLab(1).SymbolSize)
-        Call BindSpinBoxInt(OpacitySpinBox, MosaicPlot.Legend.SLab(1).VerticalSpace)
-        Call SetTextBoxValue(1, TextBox4, MosaicPlot.Legend.SLab(1).Title.Text)
+        Call BindSpinBoxInt(SpinBox14, MosaicPlot.Legend.SymbolLabels(1).SymbolSize)
+        Call BindSpinBoxInt(OpacitySpinBox, MosaicPlot.Legend.SymbolLabels(1).VerticalSpace)
+        Call SetTextBoxValue(1, TextBox4, MosaicPlot.Legend.SymbolLabels(1).Title.Text)
 
         Call BindButton(Button26)
         Call BindButton(HintButton)

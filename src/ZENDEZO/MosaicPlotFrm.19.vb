@@ -208,7 +208,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
             If MosaicPlot.Line(I).Active = 1 Then
                 NumLines = NumLines + 1
                 _rowOrder(NumLines) = I
-                If MosaicPlot.Legend.VLab(I).Show = 0 Then
+                If MosaicPlot.Legend.ValueLabels2(I).Show = 0 Then
                     Checked = False
                 Else
                     Checked = True
@@ -222,12 +222,12 @@ Partial Public NotInheritable Class MosaicPlotFrm
         For I = MosaicPlot.NumLines + 1 To MosaicPlot.Legend.NumVLab
             NumLines = NumLines + 1
             _rowOrder(NumLines) = I
-            If MosaicPlot.Legend.VLab(I).Show = 0 Then
+            If MosaicPlot.Legend.ValueLabels2(I).Show = 0 Then
                 Checked = False
             Else
                 Checked = True
             End If
-            GetCheckedListBox1().Items.Add((MosaicPlot.Legend.VLab(I).RefLineLabel), Checked)
+            GetCheckedListBox1().Items.Add((MosaicPlot.Legend.ValueLabels2(I).RefLineLabel), Checked)
 
         Next I
 
@@ -266,7 +266,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
         For I = 1 To MosaicPlot.Legend.NumGLab
             Dim GLab As String = Txt & MosaicPlot.Legend.GroupOrder(I).ToString
             Dim Show As Boolean = True
-            If MosaicPlot.Legend.GLab(MosaicPlot.Legend.GroupOrder(I)).Show = 0 Then Show = False
+            If MosaicPlot.Legend.GroupLabels(MosaicPlot.Legend.GroupOrder(I)).Show = 0 Then Show = False
             GetCheckedListBox2().Items.Add(GLab, Show)
 
         Next I
@@ -314,7 +314,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
             If MosaicPlot.ExtraSymbols.Ref(I).Active Then
                 NumLines = NumLines + 1
                 _sLabIndexMap(NumLines) = I
-                If MosaicPlot.Legend.SLab(I).Show = 0 Then
+                If MosaicPlot.Legend.SymbolLabels(I).Show = 0 Then
                     Checked = False
                 Else
                     Checked = True

@@ -269,7 +269,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
 		GetStatusPanel().Enabled = False
 		MosaicPlot.Legend.NumSLab = MosaicPlot.ExtraSymbols.NumRefs
 		' Preserve keeps the existing labels and trims or extends the array to NumRefs+1 slots.
-		ReDim Preserve MosaicPlot.Legend.SLab(MosaicPlot.ExtraSymbols.NumRefs)
+		ReDim Preserve MosaicPlot.Legend.SymbolLabels(MosaicPlot.ExtraSymbols.NumRefs)
 		LoadExtraSymbolItems(symbolIndex)
 	End Sub
 
@@ -298,7 +298,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
 		Dim oldCount As Integer = MosaicPlot.Legend.NumVLab
 		Dim oldLabels(oldCount) As LegendGroupType
 		For i = 0 To MosaicPlot.Legend.NumVLab
-			oldLabels(i) = CType(MosaicPlot.Legend.VLab(i).Clone, LegendGroupType)
+			oldLabels(i) = CType(MosaicPlot.Legend.ValueLabels2(i).Clone, LegendGroupType)
 		Next i
 
 		' For example, NumLines 2 and NumExtraLines 3 give NumVLab 5, and the extra lines fill
@@ -306,9 +306,9 @@ Partial Public NotInheritable Class MosaicPlotFrm
 		MosaicPlot.Legend.NumVLab = MosaicPlot.NumLines + MosaicPlot.NumExtraLines
 
 
-		ReDim MosaicPlot.Legend.VLab(MosaicPlot.Legend.NumVLab)
+		ReDim MosaicPlot.Legend.ValueLabels2(MosaicPlot.Legend.NumVLab)
 		For i = 0 To MosaicPlot.NumLines
-			MosaicPlot.Legend.VLab(i) = CType(oldLabels(i).Clone, LegendGroupType)
+			MosaicPlot.Legend.ValueLabels2(i) = CType(oldLabels(i).Clone, LegendGroupType)
 		Next i
 		lineIndex = MosaicPlot.NumLines
 		For extraLine = 1 To MosaicPlot.NumExtraLines
@@ -322,9 +322,9 @@ Partial Public NotInheritable Class MosaicPlotFrm
 			lineIndex += 1
 
 			If matchIndex > 0 Then
-				MosaicPlot.Legend.VLab(lineIndex) = CType(oldLabels(matchIndex).Clone, LegendGroupType)
+				MosaicPlot.Legend.ValueLabels2(lineIndex) = CType(oldLabels(matchIndex).Clone, LegendGroupType)
 			Else
-				With MosaicPlot.Legend.VLab(lineIndex)
+				With MosaicPlot.Legend.ValueLabels2(lineIndex)
 					.TxT.SetText(1, label)
 					.TxT.SetDefault(1)
 					.Title.SetText(1, StringTable.ReadString(50523))

@@ -363,7 +363,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 ' when the order is unchanged. With no row selected, SelectedIndex is -1 and slot
                 ' 0 is read.
                 groupIndex = MosaicPlot.Legend.GroupOrder(CheckedListBox2.SelectedIndex + 1)
-                Reporting.PlotRenderer3.SetFlagFromCheckBox(vControl, MosaicPlot.Legend.GLab(groupIndex).NewColumn)
+                Reporting.PlotRenderer3.SetFlagFromCheckBox(vControl, MosaicPlot.Legend.GroupLabels(groupIndex).NewColumn)
                 CheckBox3 = CType(vControl, RenlevoControls.CheckBoxNC)
 
             Case (LabelCheckBox.Name)
@@ -373,7 +373,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 ' box edits the VLab entry of the selected row's stored index, not the entry at
                 ' the row position.
                 varIndex = _rowOrder(CheckedListBox1.SelectedIndex + 1)
-                Reporting.PlotRenderer3.SetFlagFromCheckBox(vControl, MosaicPlot.Legend.VLab(varIndex).NewColumn)
+                Reporting.PlotRenderer3.SetFlagFromCheckBox(vControl, MosaicPlot.Legend.ValueLabels2(varIndex).NewColumn)
                 LabelCheckBox = CType(vControl, RenlevoControls.CheckBoxNC)
 
             Case (CheckBox10.Name)
@@ -382,7 +382,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 ' Sub-labels use _sLabIndexMap with CheckedListBox28 in the same way, with slot 1
                 ' for the first listed row.
                 subIndex = _sLabIndexMap(CheckedListBox28.SelectedIndex + 1)
-                Reporting.PlotRenderer3.SetFlagFromCheckBox(vControl, MosaicPlot.Legend.SLab(subIndex).NewColumn)
+                Reporting.PlotRenderer3.SetFlagFromCheckBox(vControl, MosaicPlot.Legend.SymbolLabels(subIndex).NewColumn)
                 CheckBox10 = CType(vControl, RenlevoControls.CheckBoxNC)
 
             Case (CheckBox6.Name)
@@ -393,7 +393,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 ' Each per-row setting looks up its row at the moment the box changes. It
                 ' therefore acts on whichever row is currently selected in the matching list, and
                 ' the spin box, panel, button or text box it enables belongs to that row's entry.
-                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.GLab(horizontalAxis).ShowVertSpace)
+                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.GroupLabels(horizontalAxis).ShowVertSpace)
                 SpinBox10 = CType(lblControl, RenlevoControls.SpinBoxNC)
                 CheckBox6 = CType(vControl, RenlevoControls.CheckBoxNC)
 
@@ -402,7 +402,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 vControl = OutlineCheckBox
                 Var = _rowOrder(CheckedListBox1.SelectedIndex + 1)
                 lblControl = WidthSpinBox
-                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.VLab(Var).ShowVertSpace)
+                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.ValueLabels2(Var).ShowVertSpace)
                 WidthSpinBox = CType(lblControl, RenlevoControls.SpinBoxNC)
                 OutlineCheckBox = CType(vControl, RenlevoControls.CheckBoxNC)
 
@@ -412,7 +412,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
 
                 subV = _sLabIndexMap(CheckedListBox28.SelectedIndex + 1)
                 lblControl = OpacitySpinBox
-                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.SLab(subV).ShowVertSpace)
+                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.SymbolLabels(subV).ShowVertSpace)
                 OpacitySpinBox = CType(lblControl, RenlevoControls.SpinBoxNC)
                 CheckBox8 = CType(vControl, RenlevoControls.CheckBoxNC)
 
@@ -421,7 +421,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 vControl = CheckBox13
                 subG = MosaicPlot.Legend.GroupOrder(CheckedListBox2.SelectedIndex + 1)
                 lblControl = Panel7
-                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.GLab(subG).CustomTitle)
+                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.GroupLabels(subG).CustomTitle)
                 Panel7 = CType(lblControl, RenlevoControls.PanelNC)
                 CheckBox13 = CType(vControl, RenlevoControls.CheckBoxNC)
 
@@ -430,7 +430,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 vControl = SmoothCheckBox
                 subVar = _rowOrder(CheckedListBox1.SelectedIndex + 1)
                 lblControl = ToolbarPanel
-                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.VLab(subVar).CustomTitle)
+                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.ValueLabels2(subVar).CustomTitle)
                 ToolbarPanel = CType(lblControl, RenlevoControls.PanelNC)
                 SmoothCheckBox = CType(vControl, RenlevoControls.CheckBoxNC)
 
@@ -439,7 +439,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 vControl = CheckBox63
                 subVari = _sLabIndexMap(CheckedListBox28.SelectedIndex + 1)
                 lblControl = FilterPanel
-                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.SLab(subVari).CustomTitle)
+                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.SymbolLabels(subVari).CustomTitle)
                 FilterPanel = CType(lblControl, RenlevoControls.PanelNC)
                 CheckBox63 = CType(vControl, RenlevoControls.CheckBoxNC)
 
@@ -457,7 +457,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 vControl = CheckBox54
                 subVara = MosaicPlot.Legend.GroupOrder(CheckedListBox2.SelectedIndex + 1)
                 lblControl = Button17
-                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.GLab(subVara).CustomFont)
+                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.GroupLabels(subVara).CustomFont)
                 Button17 = CType(lblControl, RenlevoControls.ButtonNC)
                 CheckBox54 = CType(vControl, RenlevoControls.CheckBoxNC)
 
@@ -466,7 +466,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 vControl = CheckBox53
                 subVaria = MosaicPlot.Legend.GroupOrder(CheckedListBox2.SelectedIndex + 1)
                 lblControl = TextBox46
-                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.GLab(subVaria).CustomLabel)
+                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.GroupLabels(subVaria).CustomLabel)
                 TextBox46 = CType(lblControl, RenlevoControls.TextBoxNC)
                 CheckBox53 = CType(vControl, RenlevoControls.CheckBoxNC)
 
@@ -475,7 +475,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 vControl = CheckBox55
                 subVari = MosaicPlot.Legend.GroupOrder(CheckedListBox2.SelectedIndex + 1)
                 lblControl = Button48
-                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.GLab(subVari).CustomLayout)
+                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.GroupLabels(subVari).CustomLayout)
                 Button48 = CType(lblControl, RenlevoControls.ButtonNC)
                 CheckBox55 = CType(vControl, RenlevoControls.CheckBoxNC)
 
@@ -484,7 +484,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 vControl = CheckBox12
                 subVair = MosaicPlot.Legend.GroupOrder(CheckedListBox2.SelectedIndex + 1)
                 lblControl = Panel24
-                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.GLab(subVair).CustomSize)
+                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.GroupLabels(subVair).CustomSize)
                 Panel24 = CType(lblControl, RenlevoControls.PanelNC)
                 CheckBox12 = CType(vControl, RenlevoControls.CheckBoxNC)
 
@@ -493,7 +493,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 vControl = FillCheckBox
                 subr = _rowOrder(CheckedListBox1.SelectedIndex + 1)
                 lblControl = LoadButton
-                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.VLab(subr).CustomFont)
+                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.ValueLabels2(subr).CustomFont)
                 LoadButton = CType(lblControl, RenlevoControls.ButtonNC)
                 FillCheckBox = CType(vControl, RenlevoControls.CheckBoxNC)
 
@@ -502,7 +502,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 vControl = BorderCheckBox
                 subS = _rowOrder(CheckedListBox1.SelectedIndex + 1)
                 lblControl = SaveButton
-                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.VLab(subS).CustomLayout)
+                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.ValueLabels2(subS).CustomLayout)
                 SaveButton = CType(lblControl, RenlevoControls.ButtonNC)
                 BorderCheckBox = CType(vControl, RenlevoControls.CheckBoxNC)
 
@@ -511,7 +511,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 vControl = ShadeCheckBox
                 subVari = _rowOrder(CheckedListBox1.SelectedIndex + 1)
                 lblControl = GapSpinBox
-                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.VLab(subVari).CustomWidth)
+                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.ValueLabels2(subVari).CustomWidth)
                 GapSpinBox = CType(lblControl, RenlevoControls.SpinBoxNC)
                 ShadeCheckBox = CType(vControl, RenlevoControls.CheckBoxNC)
 
@@ -520,7 +520,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 vControl = NormalizeCheckBox
                 subSize = _rowOrder(CheckedListBox1.SelectedIndex + 1)
                 lblControl = HeightSpinBox
-                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.VLab(subSize).CustomLength)
+                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.ValueLabels2(subSize).CustomLength)
                 HeightSpinBox = CType(lblControl, RenlevoControls.SpinBoxNC)
                 NormalizeCheckBox = CType(vControl, RenlevoControls.CheckBoxNC)
 
@@ -529,7 +529,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 vControl = CheckBox26
                 subSiz = _sLabIndexMap(CheckedListBox28.SelectedIndex + 1)
                 lblControl = AuxButton
-                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.SLab(subSiz).CustomFont)
+                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.SymbolLabels(subSiz).CustomFont)
                 AuxButton = CType(lblControl, RenlevoControls.ButtonNC)
                 CheckBox26 = CType(vControl, RenlevoControls.CheckBoxNC)
 
@@ -538,7 +538,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 vControl = CheckBox24
                 subSh = _sLabIndexMap(CheckedListBox28.SelectedIndex + 1)
                 lblControl = ExtraButton
-                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.SLab(subSh).CustomLayout)
+                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.SymbolLabels(subSh).CustomLayout)
                 ExtraButton = CType(lblControl, RenlevoControls.ButtonNC)
                 CheckBox24 = CType(vControl, RenlevoControls.CheckBoxNC)
 
@@ -547,7 +547,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 vControl = CheckBox182
                 subShap = _sLabIndexMap(CheckedListBox28.SelectedIndex + 1)
                 lblControl = Panel122
-                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.SLab(subShap).CustomSize)
+                Reporting.PlotRenderer3.ToggleControlAndFlag(vControl, lblControl, MosaicPlot.Legend.SymbolLabels(subShap).CustomSize)
                 Panel122 = CType(lblControl, RenlevoControls.PanelNC)
                 CheckBox182 = CType(vControl, RenlevoControls.CheckBoxNC)
 

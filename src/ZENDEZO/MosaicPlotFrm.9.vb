@@ -158,10 +158,10 @@ Partial Public NotInheritable Class MosaicPlotFrm
 					AxisHelper.ShowTextFormatDialog(Button45, MosaicPlot.Axis(3).Label, StringTable.ReadString(87698), FormKind)
 				Case Button472.Name
 					_currentActionCode = 18
-					AxisHelper.ShowTextFormatDialog(Button472, MosaicPlot.Legend.GLab(0).TxT, StringTable.ReadString(49581), FormKind)
+					AxisHelper.ShowTextFormatDialog(Button472, MosaicPlot.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), FormKind)
 				Case Button522.Name
 					_currentActionCode = 19
-					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), MosaicPlot.Legend.GLab(0).TxT, FormKind)
+					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), MosaicPlot.Legend.GroupLabels(0).TxT, FormKind)
 				Case Button48.Name
 					_currentActionCode = 20
 					' Legend entries start at index 1, and index 0 is edited by its own buttons,
@@ -169,66 +169,66 @@ Partial Public NotInheritable Class MosaicPlotFrm
 					' stored GLab index, so a reordered list still edits the group the user
 					' picked.
 					groupTextIndex = MosaicPlot.Legend.GroupOrder(CheckedListBox2.SelectedIndex + 1)
-					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & groupTextIndex.ToString() & StringTable.ReadString(49740), MosaicPlot.Legend.GLab(groupTextIndex).TxT, FormKind)
+					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & groupTextIndex.ToString() & StringTable.ReadString(49740), MosaicPlot.Legend.GroupLabels(groupTextIndex).TxT, FormKind)
 				Case Button17.Name
 					_currentActionCode = 21
 					groupFormatIndex = MosaicPlot.Legend.GroupOrder(CheckedListBox2.SelectedIndex + 1)
-					AxisHelper.ShowTextFormatDialog(Button17, MosaicPlot.Legend.GLab(groupFormatIndex).TxT, StringTable.ReadString(49713) & groupFormatIndex.ToString() & StringTable.ReadString(49767), FormKind)
+					AxisHelper.ShowTextFormatDialog(Button17, MosaicPlot.Legend.GroupLabels(groupFormatIndex).TxT, StringTable.ReadString(49713) & groupFormatIndex.ToString() & StringTable.ReadString(49767), FormKind)
 				Case Button25.Name
 					_currentActionCode = 26
-					AxisHelper.ShowTextFormatDialog(Button25, MosaicPlot.Legend.VLab(0).TxT, StringTable.ReadString(49932), FormKind)
+					AxisHelper.ShowTextFormatDialog(Button25, MosaicPlot.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), FormKind)
 				Case LoadButton.Name
 					_currentActionCode = 27
 					' _rowOrder does for line labels (VLab) what GroupOrder does for group labels.
 					lineFormatIndex = _rowOrder(CheckedListBox1.SelectedIndex + 1)
-					AxisHelper.ShowTextFormatDialog(LoadButton, MosaicPlot.Legend.VLab(lineFormatIndex).TxT, StringTable.ReadString(50023) & lineFormatIndex.ToString() & StringTable.ReadString(49767), FormKind)
+					AxisHelper.ShowTextFormatDialog(LoadButton, MosaicPlot.Legend.ValueLabels2(lineFormatIndex).TxT, StringTable.ReadString(50023) & lineFormatIndex.ToString() & StringTable.ReadString(49767), FormKind)
 				Case Button12.Name
 					_currentActionCode = 28
-					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), MosaicPlot.Legend.VLab(0).TxT, FormKind)
+					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), MosaicPlot.Legend.ValueLabels2(0).TxT, FormKind)
 				Case SaveButton.Name
 					_currentActionCode = 29
 					lineTextIndex = _rowOrder(CheckedListBox1.SelectedIndex + 1)
-					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & lineTextIndex.ToString() & StringTable.ReadString(49740), MosaicPlot.Legend.VLab(lineTextIndex).TxT, FormKind)
+					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & lineTextIndex.ToString() & StringTable.ReadString(49740), MosaicPlot.Legend.ValueLabels2(lineTextIndex).TxT, FormKind)
 				Case Button42.Name
 					_currentActionCode = 30
-					AxisHelper.ShowTextFormatDialog(Button42, MosaicPlot.Legend.SLab(0).TxT, StringTable.ReadString(50121), FormKind)
+					AxisHelper.ShowTextFormatDialog(Button42, MosaicPlot.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), FormKind)
 				Case AuxButton.Name
 					_currentActionCode = 31
 					' _sLabIndexMap maps the symbol list position to the SLab index in the same
 					' way.
 					symbolFormatIndex = _sLabIndexMap(CheckedListBox28.SelectedIndex + 1)
-					AxisHelper.ShowTextFormatDialog(AuxButton, MosaicPlot.Legend.SLab(symbolFormatIndex).TxT, StringTable.ReadString(50216) & symbolFormatIndex.ToString() & StringTable.ReadString(49767), FormKind)
+					AxisHelper.ShowTextFormatDialog(AuxButton, MosaicPlot.Legend.SymbolLabels(symbolFormatIndex).TxT, StringTable.ReadString(50216) & symbolFormatIndex.ToString() & StringTable.ReadString(49767), FormKind)
 				Case Button3.Name
 					_currentActionCode = 32
-					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), MosaicPlot.Legend.SLab(0).TxT, FormKind)
+					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), MosaicPlot.Legend.SymbolLabels(0).TxT, FormKind)
 				Case ExtraButton.Name
 					_currentActionCode = 33
 					symbolTextIndex = _sLabIndexMap(CheckedListBox28.SelectedIndex + 1)
-					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & symbolTextIndex.ToString() & StringTable.ReadString(49740), MosaicPlot.Legend.SLab(symbolTextIndex).TxT, FormKind)
+					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & symbolTextIndex.ToString() & StringTable.ReadString(49740), MosaicPlot.Legend.SymbolLabels(symbolTextIndex).TxT, FormKind)
 				Case Button2.Name
 					_currentActionCode = 35
 					groupTitleFormatIndex = MosaicPlot.Legend.GroupOrder(CheckedListBox2.SelectedIndex + 1)
-					AxisHelper.ShowTextFormatDialog(Button2, MosaicPlot.Legend.GLab(groupTitleFormatIndex).Title, StringTable.ReadString(50322), FormKind)
+					AxisHelper.ShowTextFormatDialog(Button2, MosaicPlot.Legend.GroupLabels(groupTitleFormatIndex).Title, StringTable.ReadString(50322), FormKind)
 				Case Button14.Name
 					_currentActionCode = 36
 					groupTitleIndex = MosaicPlot.Legend.GroupOrder(CheckedListBox2.SelectedIndex + 1)
-					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & groupTitleIndex.ToString() & StringTable.ReadString(50403), MosaicPlot.Legend.GLab(groupTitleIndex).Title, FormKind)
+					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & groupTitleIndex.ToString() & StringTable.ReadString(50403), MosaicPlot.Legend.GroupLabels(groupTitleIndex).Title, FormKind)
 				Case DefaultsButton.Name
 					_currentActionCode = 39
 					lineTitleFormatIndex = _rowOrder(CheckedListBox1.SelectedIndex + 1)
-					AxisHelper.ShowTextFormatDialog(DefaultsButton, MosaicPlot.Legend.VLab(lineTitleFormatIndex).Title, StringTable.ReadString(50526), FormKind)
+					AxisHelper.ShowTextFormatDialog(DefaultsButton, MosaicPlot.Legend.ValueLabels2(lineTitleFormatIndex).Title, StringTable.ReadString(50526), FormKind)
 				Case RefreshButton.Name
 					_currentActionCode = 40
 					lineTitleIndex = _rowOrder(CheckedListBox1.SelectedIndex + 1)
-					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) & lineTitleIndex.ToString() & StringTable.ReadString(50403), MosaicPlot.Legend.VLab(lineTitleIndex).Title, FormKind)
+					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) & lineTitleIndex.ToString() & StringTable.ReadString(50403), MosaicPlot.Legend.ValueLabels2(lineTitleIndex).Title, FormKind)
 				Case Button26.Name
 					_currentActionCode = 41
 					symbolTitleFormatIndex = _sLabIndexMap(CheckedListBox28.SelectedIndex + 1)
-					AxisHelper.ShowTextFormatDialog(DefaultsButton, MosaicPlot.Legend.SLab(symbolTitleFormatIndex).Title, StringTable.ReadString(50526), FormKind)
+					AxisHelper.ShowTextFormatDialog(DefaultsButton, MosaicPlot.Legend.SymbolLabels(symbolTitleFormatIndex).Title, StringTable.ReadString(50526), FormKind)
 				Case HintButton.Name
 					_currentActionCode = 42
 					symbolTitleIndex = _sLabIndexMap(CheckedListBox28.SelectedIndex + 1)
-					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & symbolTitleIndex.ToString() & StringTable.ReadString(50403), MosaicPlot.Legend.SLab(symbolTitleIndex).Title, FormKind)
+					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & symbolTitleIndex.ToString() & StringTable.ReadString(50403), MosaicPlot.Legend.SymbolLabels(symbolTitleIndex).Title, FormKind)
 				Case Button482.Name
 					_currentActionCode = 201
 					AxisHelper.ShowTickmarkDialog(0, Button482, MosaicPlot.Axis(0).Line, MosaicPlot.Axis(0).TickMajor, StringTable.ReadString(87801), 0, FormKind)
@@ -316,28 +316,28 @@ Partial Public NotInheritable Class MosaicPlotFrm
 					oldCount = MosaicPlot.Legend.NumVLab
 					ReDim oldLabels(oldCount)
 					For copyIndex = 0 To MosaicPlot.Legend.NumVLab
-						oldLabels(copyIndex) = CType(MosaicPlot.Legend.VLab(copyIndex).Clone(), LegendStructures.LegendGroupType)
+						oldLabels(copyIndex) = CType(MosaicPlot.Legend.ValueLabels2(copyIndex).Clone(), LegendStructures.LegendGroupType)
 					Next
 					' Example: with 2 lines and 1 extra line, the old layout is 0 heading, 1–2
 					' lines, 3 extra. After the add, NumLines is 3 and NumVLab is 4. Entries 0–2
 					' are copied, 3 gets a new default label, and old 3 moves to 4. This assumes
 					' the old NumVLab equaled NumLines + NumExtraLines before the add.
 					MosaicPlot.Legend.NumVLab = MosaicPlot.NumLines + MosaicPlot.NumExtraLines
-					ReDim MosaicPlot.Legend.VLab(MosaicPlot.Legend.NumVLab)
+					ReDim MosaicPlot.Legend.ValueLabels2(MosaicPlot.Legend.NumVLab)
 					lineCount = 0
 					' The loop starts at 0 so the heading at VLab(0) is carried over too.
 					For lineIndex = 0 To MosaicPlot.NumLines
 						If lineIndex < MosaicPlot.NumLines Then
-							MosaicPlot.Legend.VLab(lineIndex) = CType(oldLabels(lineIndex).Clone(), LegendStructures.LegendGroupType)
+							MosaicPlot.Legend.ValueLabels2(lineIndex) = CType(oldLabels(lineIndex).Clone(), LegendStructures.LegendGroupType)
 						Else
-							PlotRenderer3.ConfigureLegendGroup(3, MosaicPlot.NumLines, MosaicPlot.Legend.VLab(lineIndex))
+							PlotRenderer3.ConfigureLegendGroup(3, MosaicPlot.NumLines, MosaicPlot.Legend.ValueLabels2(lineIndex))
 						End If
 						lineCount = lineCount + 1
 					Next lineIndex
 					For extraIndex = 1 To MosaicPlot.NumExtraLines
 						' Extra-line labels shift up by one slot; "- 1" reads each one from its
 						' old slot.
-						MosaicPlot.Legend.VLab(extraIndex + MosaicPlot.NumLines) = CType(oldLabels(extraIndex + MosaicPlot.NumLines - 1).Clone(), LegendStructures.LegendGroupType)
+						MosaicPlot.Legend.ValueLabels2(extraIndex + MosaicPlot.NumLines) = CType(oldLabels(extraIndex + MosaicPlot.NumLines - 1).Clone(), LegendStructures.LegendGroupType)
 					Next extraIndex
 					' NumLines - 1 is the list position of the new line, because list positions
 					' are entry indices minus one.
@@ -349,7 +349,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
 					' from VLab so each line stays paired with its legend label.
 					If MosaicPlot.NumLines > 1 And removeLine >= 0 Then
 						PlotFormFactory.RemoveArrayItem(MosaicPlot.NumLines, removeLine, MosaicPlot.Line)
-						PlotFormFactory.RemoveArrayItem(MosaicPlot.Legend.NumVLab, removeLine, MosaicPlot.Legend.VLab)
+						PlotFormFactory.RemoveArrayItem(MosaicPlot.Legend.NumVLab, removeLine, MosaicPlot.Legend.ValueLabels2)
 						LoadLineItems(MosaicPlot.NumLines - 1)
 						LoadLegendItems(MosaicPlot.NumLines - 1)
 					End If
@@ -396,8 +396,8 @@ Partial Public NotInheritable Class MosaicPlotFrm
 						.LocationY = ""
 					End With
 					MosaicPlot.Legend.NumSLab = MosaicPlot.ExtraSymbols.NumRefs
-					ReDim Preserve MosaicPlot.Legend.SLab(MosaicPlot.ExtraSymbols.NumRefs)
-					PlotRenderer3.ConfigureLegendGroup(4, MosaicPlot.ExtraSymbols.NumRefs, MosaicPlot.Legend.SLab(MosaicPlot.ExtraSymbols.NumRefs))
+					ReDim Preserve MosaicPlot.Legend.SymbolLabels(MosaicPlot.ExtraSymbols.NumRefs)
+					PlotRenderer3.ConfigureLegendGroup(4, MosaicPlot.ExtraSymbols.NumRefs, MosaicPlot.Legend.SymbolLabels(MosaicPlot.ExtraSymbols.NumRefs))
 					LoadSymbolGroups(symbolIndex)
 					LoadExtraSymbolItems(MosaicPlot.ExtraSymbols.NumRefs)
 				Case Button6.Name
@@ -416,7 +416,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
 						Call PlotFormFactory.RemoveArrayItem(MosaicPlot.ExtraSymbols.NumGroups, removeSymbol, MosaicPlot.ExtraSymbols.Group)
 						Call PlotFormFactory.RemoveArrayItem(MosaicPlot.ExtraSymbols.NumRefs, removeSymbol, MosaicPlot.ExtraSymbols.Ref)
 						Call PlotFormFactory.RemoveArrayItem(groupCount, removeSymbol, MosaicPlot.ExtraSymbols.Value)
-						Call PlotFormFactory.RemoveArrayItem(MosaicPlot.Legend.NumSLab, removeSymbol, MosaicPlot.Legend.SLab)
+						Call PlotFormFactory.RemoveArrayItem(MosaicPlot.Legend.NumSLab, removeSymbol, MosaicPlot.Legend.SymbolLabels)
 						LoadSymbolGroups(nextSymbol)
 						LoadExtraSymbolItems(nextSymbol)
 					End If

@@ -21,61 +21,61 @@ Partial Public NotInheritable Class ParetoFrm
         ' one. The value it returns is the GLab index, which need not equal the list position.
         J = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1)
         If ParetoCheckedList03.GetItemChecked(ParetoCheckedList03.SelectedIndex) = False Then
-            _barChart.Legend.GLab(J).Show = 0
+            _barChart.Legend.GroupLabels(J).Show = 0
             GetPanel05().Enabled = False
         Else
-            _barChart.Legend.GLab(J).Show = 1
+            _barChart.Legend.GroupLabels(J).Show = 1
             GetPanel05().Enabled = True
         End If
 
         ' Any nonzero flag value counts as set. Only Show is written back here, and only as 0 or
         ' 1.
-        If _barChart.Legend.GLab(J).CustomFont = 0 Then
+        If _barChart.Legend.GroupLabels(J).CustomFont = 0 Then
             GetCheckBox02().Checked = False
         Else
             GetCheckBox02().Checked = True
         End If
 
-        If _barChart.Legend.GLab(J).CustomLabel = 0 Then
+        If _barChart.Legend.GroupLabels(J).CustomLabel = 0 Then
             GetCheckBox01().Checked = False
         Else
             GetCheckBox01().Checked = True
         End If
 
-        If _barChart.Legend.GLab(J).CustomLayout = 0 Then
+        If _barChart.Legend.GroupLabels(J).CustomLayout = 0 Then
             GetCheckBox032().Checked = False
         Else
             GetCheckBox032().Checked = True
         End If
 
-        If _barChart.Legend.GLab(J).CustomTitle = 0 Then
+        If _barChart.Legend.GroupLabels(J).CustomTitle = 0 Then
             ParetoCheckBox07.Checked = False
         Else
             ParetoCheckBox07.Checked = True
         End If
 
-        If _barChart.Legend.GLab(J).CustomSize = 0 Then
+        If _barChart.Legend.GroupLabels(J).CustomSize = 0 Then
             GetCheckBox4().Checked = False
         Else
             GetCheckBox4().Checked = True
         End If
 
-        If _barChart.Legend.GLab(J).NewColumn = 0 Then
+        If _barChart.Legend.GroupLabels(J).NewColumn = 0 Then
             ParetoCheckBox01.Checked = False
         Else
             ParetoCheckBox01.Checked = True
         End If
 
-        If _barChart.Legend.GLab(J).ShowVertSpace = 0 Then
+        If _barChart.Legend.GroupLabels(J).ShowVertSpace = 0 Then
             ParetoCheckBox04.Checked = False
         Else
             ParetoCheckBox04.Checked = True
         End If
 
-        GetTextBox10().Text = _barChart.Legend.GLab(J).TxT.Text
-        ParetoTextBox01.Text = _barChart.Legend.GLab(J).Title.Text
-        GetSpinBox12().Value = _barChart.Legend.GLab(J).SymbolSize
-        ParetoSpinBox03.Value = _barChart.Legend.GLab(J).VerticalSpace
+        GetTextBox10().Text = _barChart.Legend.GroupLabels(J).TxT.Text
+        ParetoTextBox01.Text = _barChart.Legend.GroupLabels(J).Title.Text
+        GetSpinBox12().Value = _barChart.Legend.GroupLabels(J).SymbolSize
+        ParetoSpinBox03.Value = _barChart.Legend.GroupLabels(J).VerticalSpace
         StartBackgroundRedraw()
     End Sub
 #End Region
@@ -154,60 +154,60 @@ Partial Public NotInheritable Class ParetoFrm
 
         If J <= _barChart.Legend.NumVLab And J > 0 Then
             If Checked = False Then
-                _barChart.Legend.VLab(J).Show = 0
+                _barChart.Legend.ValueLabels2(J).Show = 0
                 GetPanel09().Enabled = False
             Else
-                _barChart.Legend.VLab(J).Show = 1
+                _barChart.Legend.ValueLabels2(J).Show = 1
                 GetPanel09().Enabled = True
             End If
 
-            If _barChart.Legend.VLab(J).CustomFont = 0 Then
+            If _barChart.Legend.ValueLabels2(J).CustomFont = 0 Then
                 GetCheckBox072().Checked = False
             Else
                 GetCheckBox072().Checked = True
             End If
 
-            If _barChart.Legend.VLab(J).CustomLayout = 0 Then
+            If _barChart.Legend.ValueLabels2(J).CustomLayout = 0 Then
                 GetCheckBox06().Checked = False
             Else
                 GetCheckBox06().Checked = True
             End If
 
-            If _barChart.Legend.VLab(J).CustomTitle = 0 Then
+            If _barChart.Legend.ValueLabels2(J).CustomTitle = 0 Then
                 ParetoCheckBox08.Checked = False
             Else
                 ParetoCheckBox08.Checked = True
             End If
 
-            If _barChart.Legend.VLab(J).CustomWidth = 0 Then
+            If _barChart.Legend.ValueLabels2(J).CustomWidth = 0 Then
                 GetCheckBox052().Checked = False
             Else
                 GetCheckBox052().Checked = True
             End If
 
-            If _barChart.Legend.VLab(J).CustomLength = 0 Then
+            If _barChart.Legend.ValueLabels2(J).CustomLength = 0 Then
                 GetCheckBox042().Checked = False
             Else
                 GetCheckBox042().Checked = True
             End If
 
-            If _barChart.Legend.VLab(J).NewColumn = 0 Then
+            If _barChart.Legend.ValueLabels2(J).NewColumn = 0 Then
                 GetCheckBox5().Checked = False
             Else
                 GetCheckBox5().Checked = True
             End If
 
-            If _barChart.Legend.VLab(J).ShowVertSpace = 0 Then
+            If _barChart.Legend.ValueLabels2(J).ShowVertSpace = 0 Then
                 ParetoCheckBox05.Checked = False
             Else
                 ParetoCheckBox05.Checked = True
             End If
 
-            GetTextBox1().Text = _barChart.Legend.VLab(J).TxT.Text
-            ParetoTextBox02.Text = _barChart.Legend.VLab(J).Title.Text
-            GetSpinBox03().Value = _barChart.Legend.VLab(J).Width
-            GetSpinBox02().Value = _barChart.Legend.VLab(J).Length
-            ParetoSpinBox04.Value = _barChart.Legend.VLab(J).VerticalSpace
+            GetTextBox1().Text = _barChart.Legend.ValueLabels2(J).TxT.Text
+            ParetoTextBox02.Text = _barChart.Legend.ValueLabels2(J).Title.Text
+            GetSpinBox03().Value = _barChart.Legend.ValueLabels2(J).Width
+            GetSpinBox02().Value = _barChart.Legend.ValueLabels2(J).Length
+            ParetoSpinBox04.Value = _barChart.Legend.ValueLabels2(J).VerticalSpace
         End If
     End Sub
 #End Region
@@ -224,61 +224,61 @@ Partial Public NotInheritable Class ParetoFrm
 
         If J <= _barChart.Legend.NumSLab And J > 0 Then
             If Checked = False Then
-                _barChart.Legend.SLab(J).Show = 0
+                _barChart.Legend.SymbolLabels(J).Show = 0
                 GetPanel13().Enabled = False
             Else
-                _barChart.Legend.SLab(J).Show = 1
+                _barChart.Legend.SymbolLabels(J).Show = 1
                 GetPanel13().Enabled = True
             End If
 
-            If _barChart.Legend.SLab(J).CustomFont = 0 Then
+            If _barChart.Legend.SymbolLabels(J).CustomFont = 0 Then
                 GetCheckBox28().Checked = False
             Else
                 GetCheckBox28().Checked = True
             End If
 
-            If _barChart.Legend.SLab(J).CustomLayout = 0 Then
+            If _barChart.Legend.SymbolLabels(J).CustomLayout = 0 Then
                 GetCheckBox12().Checked = False
             Else
                 GetCheckBox12().Checked = True
             End If
 
-            If _barChart.Legend.SLab(J).CustomTitle = 0 Then
+            If _barChart.Legend.SymbolLabels(J).CustomTitle = 0 Then
                 ParetoCheckBox09.Checked = False
             Else
                 ParetoCheckBox09.Checked = True
             End If
 
-            If _barChart.Legend.SLab(J).CustomSize = 0 Then
+            If _barChart.Legend.SymbolLabels(J).CustomSize = 0 Then
                 GetCheckBox8().Checked = False
             Else
                 GetCheckBox8().Checked = True
             End If
 
-            GetTextBox2().Text = _barChart.Legend.SLab(J).TxT.Text
-            ParetoTextBox03.Text = _barChart.Legend.SLab(J).Title.Text
+            GetTextBox2().Text = _barChart.Legend.SymbolLabels(J).TxT.Text
+            ParetoTextBox03.Text = _barChart.Legend.SymbolLabels(J).Title.Text
             ' A size of zero or less is replaced by 100 and written back to the structure. Merely
             ' selecting such an entry therefore changes the chart data.
-            If _barChart.Legend.SLab(J).SymbolSize > 0 Then
-                GetSpinBox11().Value = _barChart.Legend.SLab(J).SymbolSize
+            If _barChart.Legend.SymbolLabels(J).SymbolSize > 0 Then
+                GetSpinBox11().Value = _barChart.Legend.SymbolLabels(J).SymbolSize
             Else
-                _barChart.Legend.SLab(J).SymbolSize = 100
-                GetSpinBox11().Value = _barChart.Legend.SLab(J).SymbolSize
+                _barChart.Legend.SymbolLabels(J).SymbolSize = 100
+                GetSpinBox11().Value = _barChart.Legend.SymbolLabels(J).SymbolSize
             End If
 
-            If _barChart.Legend.SLab(J).NewColumn = 0 Then
+            If _barChart.Legend.SymbolLabels(J).NewColumn = 0 Then
                 GetCheckBox6().Checked = False
             Else
                 GetCheckBox6().Checked = True
             End If
 
-            If _barChart.Legend.SLab(J).ShowVertSpace = 0 Then
+            If _barChart.Legend.SymbolLabels(J).ShowVertSpace = 0 Then
                 ParetoCheckBox06.Checked = False
             Else
                 ParetoCheckBox06.Checked = True
             End If
 
-            ParetoSpinBox05.Value = _barChart.Legend.SLab(J).VerticalSpace
+            ParetoSpinBox05.Value = _barChart.Legend.SymbolLabels(J).VerticalSpace
 
             ' ApplyLegendSymbols is skipped while _isFlagSet4 is True, but the redraw still runs.
             If _isFlagSet4 = False Then

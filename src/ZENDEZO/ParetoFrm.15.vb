@@ -124,7 +124,7 @@ Partial Public NotInheritable Class ParetoFrm
                 CNum += 1
                 _intArray4(CNum) = i
 
-                If _barChart.Legend.VLab(i).Show = 0 Then
+                If _barChart.Legend.ValueLabels2(i).Show = 0 Then
                     Check = False
                 Else
                     Check = True
@@ -137,12 +137,12 @@ Partial Public NotInheritable Class ParetoFrm
         For i = _barChart.NumLines + 1 To _barChart.Legend.NumVLab
             CNum += 1
             _intArray4(CNum) = i
-            If _barChart.Legend.VLab(i).Show = 0 Then
+            If _barChart.Legend.ValueLabels2(i).Show = 0 Then
                 Check = False
             Else
                 Check = True
             End If
-            Me.ParetoCheckedList02.Items.Add(_barChart.Legend.VLab(i).RefLineLabel, Check)
+            Me.ParetoCheckedList02.Items.Add(_barChart.Legend.ValueLabels2(i).RefLineLabel, Check)
         Next
 
         If CNum > 0 Then
@@ -179,7 +179,7 @@ Partial Public NotInheritable Class ParetoFrm
             ' position in the list.
             TempStr = Hstr + _barChart.Legend.GroupOrder(i).ToString
             Check = True
-            If _barChart.Legend.GLab(_barChart.Legend.GroupOrder(i)).Show = 0 Then Check = False
+            If _barChart.Legend.GroupLabels(_barChart.Legend.GroupOrder(i)).Show = 0 Then Check = False
             Me.ParetoCheckedList03.Items.Add(TempStr, Check)
         Next i
         ' This guard is needed because an empty list accepts no SelectedIndex other than -1, and
@@ -220,7 +220,7 @@ Partial Public NotInheritable Class ParetoFrm
                 _intArray3(RefNumber) = i
                 ' The check mark reflects whether the legend label is shown, while Active decides
                 ' whether the reference is listed at all.
-                If _barChart.Legend.SLab(i).Show = 0 Then
+                If _barChart.Legend.SymbolLabels(i).Show = 0 Then
                     Check = False
                 Else
                     Check = True

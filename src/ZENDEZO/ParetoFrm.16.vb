@@ -252,7 +252,7 @@ Partial Public NotInheritable Class ParetoFrm
 		_barChart.Legend.NumSLab = _barChart.ExtraSymbols.NumRefs
 		
 		' Preserve keeps existing symbol labels and only resizes to the last index NumRefs.
-		ReDim Preserve _barChart.Legend.SLab(_barChart.ExtraSymbols.NumRefs) 'R136 plot
+		ReDim Preserve _barChart.Legend.SymbolLabels(_barChart.ExtraSymbols.NumRefs) 'R136 plot
 		Call FillExtraSymbolList(ComboIndex)
 	End Sub
 	
@@ -299,16 +299,16 @@ Partial Public NotInheritable Class ParetoFrm
 		' Entries are read back from TempVertSlab because ReDim without Preserve discards the old
 		' VLab contents. This needs the old NumVLab to be at least NumLines.
 		For I = 0 To _barChart.Legend.NumVLab
-			TempVertSlab(I) = _barChart.Legend.VLab(I).Clone
+			TempVertSlab(I) = _barChart.Legend.ValueLabels2(I).Clone
 		Next I
 		
 		' NumVLab is the last index, not a count. For example, NumLines = 2 and NumExtraLines = 3
 		' give NumVLab = 5, with extra lines in slots 3 to 5.
 		_barChart.Legend.NumVLab = _barChart.NumLines + _barChart.NumExtraLines
 		
-		ReDim _barChart.Legend.VLab(_barChart.Legend.NumVLab)
+		ReDim _barChart.Legend.ValueLabels2(_barChart.Legend.NumVLab)
 		For I = 0 To _barChart.NumLines
-			_barChart.Legend.VLab(I) = TempVertSlab(I).Clone
+			_barChart.Legend.ValueLabels2(I) = TempVertSlab(I).Clone
 		Next I
 		
 		J = _barChart.NumLines
@@ -328,10 +328,10 @@ Partial Public NotInheritable Class ParetoFrm
 			J = J + 1
 			
 			If FoundLabel > 0 Then
-				_barChart.Legend.VLab(J) = TempVertSlab(FoundLabel).Clone
+				_barChart.Legend.ValueLabels2(J) = TempVertSlab(FoundLabel).Clone
 			Else
 				'R307 plot
-				With _barChart.Legend.VLab(J)
+				With _barChart.Legend.ValueLabels2(J)
 					.TxT.SetText(1, LabelWas)
 					.TxT.UpdateText(1)
 					.Title.SetText(1, StringTable.ReadString(50523))

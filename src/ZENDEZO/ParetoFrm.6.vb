@@ -132,57 +132,57 @@ Partial Public NotInheritable Class ParetoFrm
             Case Button11.Name : CurrentStep = 17
                 AxisHelper.EditFont(Button11, _barChart.Axis(3).Label, StringTable.ReadString(87698), CInt(FormKind))
             Case Button62.Name : CurrentStep = 18
-                AxisHelper.EditFont(Button62, _barChart.Legend.GLab(0).TxT, StringTable.ReadString(49581), CInt(FormKind))
+                AxisHelper.EditFont(Button62, _barChart.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), CInt(FormKind))
             Case Button013.Name : CurrentStep = 19
-                AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), _barChart.Legend.GLab(0).TxT, CInt(FormKind))
+                AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), _barChart.Legend.GroupLabels(0).TxT, CInt(FormKind))
             Case Button7.Name : CurrentStep = 20
                 ' GroupOrder maps a list position to a group number. The editor works on the group
                 ' shown at that position, not on GLab at the position index.
                 Dim Num As Integer = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1)
-                AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & Num.ToString() & StringTable.ReadString(49740), _barChart.Legend.GLab(Num).TxT, CInt(FormKind))
+                AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & Num.ToString() & StringTable.ReadString(49740), _barChart.Legend.GroupLabels(Num).TxT, CInt(FormKind))
             Case Button12.Name : CurrentStep = 21
                 Dim Num As Integer = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1)
-                AxisHelper.EditFont(Button12, _barChart.Legend.GLab(Num).TxT, StringTable.ReadString(49713) & Num.ToString() & StringTable.ReadString(49767), CInt(FormKind))
+                AxisHelper.EditFont(Button12, _barChart.Legend.GroupLabels(Num).TxT, StringTable.ReadString(49713) & Num.ToString() & StringTable.ReadString(49767), CInt(FormKind))
             Case Button033.Name : CurrentStep = 26
-                AxisHelper.EditFont(Button033, _barChart.Legend.VLab(0).TxT, StringTable.ReadString(49932), CInt(FormKind))
+                AxisHelper.EditFont(Button033, _barChart.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), CInt(FormKind))
             Case Button07.Name : CurrentStep = 27
                 ' _intArray4 maps the ParetoCheckedList02 position to the VLab entry to edit.
                 Dim Num As Integer = _intArray4(ParetoCheckedList02.SelectedIndex + 1)
-                AxisHelper.EditFont(Button07, _barChart.Legend.VLab(Num).TxT, StringTable.ReadString(50023) & Num.ToString() & StringTable.ReadString(49767), CInt(FormKind))
+                AxisHelper.EditFont(Button07, _barChart.Legend.ValueLabels2(Num).TxT, StringTable.ReadString(50023) & Num.ToString() & StringTable.ReadString(49767), CInt(FormKind))
             Case Button022.Name : CurrentStep = 28
-                AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), _barChart.Legend.VLab(0).TxT, CInt(FormKind))
+                AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), _barChart.Legend.ValueLabels2(0).TxT, CInt(FormKind))
             Case Button063.Name : CurrentStep = 29
                 Dim Num As Integer = _intArray4(ParetoCheckedList02.SelectedIndex + 1)
-                AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & Num.ToString() & StringTable.ReadString(49740), _barChart.Legend.VLab(Num).TxT, CInt(FormKind))
+                AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & Num.ToString() & StringTable.ReadString(49740), _barChart.Legend.ValueLabels2(Num).TxT, CInt(FormKind))
             Case Button053.Name : CurrentStep = 30
-                AxisHelper.EditFont(Button053, _barChart.Legend.SLab(0).TxT, StringTable.ReadString(50121), CInt(FormKind))
+                AxisHelper.EditFont(Button053, _barChart.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), CInt(FormKind))
             Case Button093.Name : CurrentStep = 31
                 ' _intArray3 maps the ParetoCheckedList01 position to the SLab entry to edit.
                 Dim Numb As Integer = _intArray3(ParetoCheckedList01.SelectedIndex + 1)
-                AxisHelper.EditFont(Button093, _barChart.Legend.SLab(Numb).TxT, StringTable.ReadString(50216) & Numb.ToString() & StringTable.ReadString(49767), CInt(FormKind))
+                AxisHelper.EditFont(Button093, _barChart.Legend.SymbolLabels(Numb).TxT, StringTable.ReadString(50216) & Numb.ToString() & StringTable.ReadString(49767), CInt(FormKind))
             Case Button04.Name : CurrentStep = 32
-                AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), _barChart.Legend.SLab(0).TxT, CInt(FormKind))
+                AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), _barChart.Legend.SymbolLabels(0).TxT, CInt(FormKind))
             Case Button082.Name : CurrentStep = 33
                 Dim Numb As Integer = _intArray3(ParetoCheckedList01.SelectedIndex + 1)
-                AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & Numb.ToString() & StringTable.ReadString(49740), _barChart.Legend.SLab(Numb).TxT, CInt(FormKind))
+                AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & Numb.ToString() & StringTable.ReadString(49740), _barChart.Legend.SymbolLabels(Numb).TxT, CInt(FormKind))
             Case ParetoButton04.Name : CurrentStep = 35
                 Dim Num As Integer = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1)
-                AxisHelper.EditFont(ParetoButton04, _barChart.Legend.GLab(Num).Title, StringTable.ReadString(50322), CInt(FormKind))
+                AxisHelper.EditFont(ParetoButton04, _barChart.Legend.GroupLabels(Num).Title, StringTable.ReadString(50322), CInt(FormKind))
             Case ParetoButton03.Name : CurrentStep = 36
                 Dim Num As Integer = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1)
-                AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & Num.ToString() & StringTable.ReadString(50403), _barChart.Legend.GLab(Num).Title, CInt(FormKind))
+                AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & Num.ToString() & StringTable.ReadString(50403), _barChart.Legend.GroupLabels(Num).Title, CInt(FormKind))
             Case ParetoButton06.Name : CurrentStep = 39
                 Dim Numb As Integer = _intArray4(ParetoCheckedList02.SelectedIndex + 1)
-                AxisHelper.EditFont(ParetoButton06, _barChart.Legend.VLab(Numb).Title, StringTable.ReadString(50526), CInt(FormKind))
+                AxisHelper.EditFont(ParetoButton06, _barChart.Legend.ValueLabels2(Numb).Title, StringTable.ReadString(50526), CInt(FormKind))
             Case ParetoButton05.Name : CurrentStep = 40
                 Dim Numb As Integer = _intArray4(ParetoCheckedList02.SelectedIndex + 1)
-                AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) & Numb.ToString() & StringTable.ReadString(50403), _barChart.Legend.VLab(Numb).Title, CInt(FormKind))
+                AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) & Numb.ToString() & StringTable.ReadString(50403), _barChart.Legend.ValueLabels2(Numb).Title, CInt(FormKind))
             Case ParetoButton08.Name : CurrentStep = 41
                 Dim Numb As Integer = _intArray3(ParetoCheckedList01.SelectedIndex + 1)
-                AxisHelper.EditFont(ParetoButton08, _barChart.Legend.SLab(Numb).Title, StringTable.ReadString(50526), CInt(FormKind))
+                AxisHelper.EditFont(ParetoButton08, _barChart.Legend.SymbolLabels(Numb).Title, StringTable.ReadString(50526), CInt(FormKind))
             Case ParetoButton07.Name : CurrentStep = 42
                 Dim Numb As Integer = _intArray3(ParetoCheckedList01.SelectedIndex + 1)
-                AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & Numb.ToString() & StringTable.ReadString(50403), _barChart.Legend.SLab(Numb).Title, CInt(FormKind))
+                AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & Numb.ToString() & StringTable.ReadString(50403), _barChart.Legend.SymbolLabels(Numb).Title, CInt(FormKind))
             Case Button072.Name : CurrentStep = 201
                 Dim O As Integer = 0
                 AxisHelper.EditLine(O, Button072, _barChart.Axis(0).Line, _barChart.Axis(0).TickMajor, StringTable.ReadString(87801), 0, CInt(FormKind))
@@ -244,28 +244,28 @@ Partial Public NotInheritable Class ParetoFrm
                 _barChart.Line(_barChart.NumLines).Line = _barChart.Line(_barChart.NumLines - 1).Line.Clone
                 Dim OldVLab(_barChart.Legend.NumVLab) As LegendStructures.LegendGroupType
                 For I As Integer = 0 To _barChart.Legend.NumVLab
-                    OldVLab(I) = _barChart.Legend.VLab(I).Clone
+                    OldVLab(I) = _barChart.Legend.ValueLabels2(I).Clone
                 Next
                 ' The legend holds line entries 1..NumLines followed by the extra lines. For
                 ' example, going from 2 to 3 lines with 2 extra lines moves NumVLab from 4 to 5.
                 _barChart.Legend.NumVLab = _barChart.NumLines + _barChart.NumExtraLines
                 ' ReDim without Preserve drops every legend entry. That is why OldVLab is filled
                 ' first and all entries are copied back from it.
-                ReDim _barChart.Legend.VLab(_barChart.Legend.NumVLab)
+                ReDim _barChart.Legend.ValueLabels2(_barChart.Legend.NumVLab)
                 ' Entries below the new NumLines keep their old slots. The slot at NumLines gets a
                 ' fresh line entry.
                 For I As Integer = 0 To _barChart.NumLines
                     If I < _barChart.NumLines Then
-                        _barChart.Legend.VLab(I) = OldVLab(I).Clone
+                        _barChart.Legend.ValueLabels2(I) = OldVLab(I).Clone
                     Else
-                        PlotRenderer3.ConfigureLegendGroup(3, _barChart.NumLines, _barChart.Legend.VLab(I))
+                        PlotRenderer3.ConfigureLegendGroup(3, _barChart.NumLines, _barChart.Legend.ValueLabels2(I))
                     End If
                 Next
                 ' Extra-line entries move up one slot. With the numbers above, old entries 3 and 4
                 ' land in 4 and 5. This needs the old NumVLab to equal the old NumLines plus
                 ' NumExtraLines, or OldVLab is indexed past its end.
                 For I As Integer = 1 To _barChart.NumExtraLines
-                    _barChart.Legend.VLab(I + _barChart.NumLines) = OldVLab(I + _barChart.NumLines - 1).Clone
+                    _barChart.Legend.ValueLabels2(I + _barChart.NumLines) = OldVLab(I + _barChart.NumLines - 1).Clone
                 Next
                 ' Lists are zero-based while entries start at 1. NumLines - 1 is the new line's
                 ' position in the list.
@@ -277,7 +277,7 @@ Partial Public NotInheritable Class ParetoFrm
                 ' so line k keeps its legend entry at VLab(k).
                 If _barChart.NumLines > 1 And P >= 0 Then
                     PlotFormFactory.RemoveArrayItem(_barChart.NumLines, P, _barChart.Line)
-                    PlotFormFactory.RemoveArrayItem(_barChart.Legend.NumVLab, P, _barChart.Legend.VLab)
+                    PlotFormFactory.RemoveArrayItem(_barChart.Legend.NumVLab, P, _barChart.Legend.ValueLabels2)
                     FillLineList(_barChart.NumLines - 1)
                     FillLegendList(_barChart.NumLines - 1)
                 End If
@@ -325,8 +325,8 @@ Partial Public NotInheritable Class ParetoFrm
                 _barChart.ExtraSymbols.Ref(_barChart.ExtraSymbols.NumRefs).LocationY = ""
                 ' The symbol legend count follows NumRefs, so SLab gets one entry per ref.
                 _barChart.Legend.NumSLab = _barChart.ExtraSymbols.NumRefs
-                ReDim Preserve _barChart.Legend.SLab(_barChart.ExtraSymbols.NumRefs)
-                PlotRenderer3.ConfigureLegendGroup(4, _barChart.ExtraSymbols.NumRefs, _barChart.Legend.SLab(_barChart.ExtraSymbols.NumRefs))
+                ReDim Preserve _barChart.Legend.SymbolLabels(_barChart.ExtraSymbols.NumRefs)
+                PlotRenderer3.ConfigureLegendGroup(4, _barChart.ExtraSymbols.NumRefs, _barChart.Legend.SymbolLabels(_barChart.ExtraSymbols.NumRefs))
                 FillSymbolGroupList(P)
                 FillExtraSymbolList(_barChart.ExtraSymbols.NumRefs)
             Case Button083.Name
@@ -343,7 +343,7 @@ Partial Public NotInheritable Class ParetoFrm
                     PlotFormFactory.RemoveArrayItem(_barChart.ExtraSymbols.NumGroups, P, _barChart.ExtraSymbols.Group)
                     PlotFormFactory.RemoveArrayItem(_barChart.ExtraSymbols.NumRefs, P, _barChart.ExtraSymbols.Ref)
                     PlotFormFactory.RemoveArrayItem(G, P, _barChart.ExtraSymbols.Value)
-                    PlotFormFactory.RemoveArrayItem(_barChart.Legend.NumSLab, P, _barChart.Legend.SLab)
+                    PlotFormFactory.RemoveArrayItem(_barChart.Legend.NumSLab, P, _barChart.Legend.SymbolLabels)
                     FillSymbolGroupList(GG)
                     FillExtraSymbolList(GG)
                 End If

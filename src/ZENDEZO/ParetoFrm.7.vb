@@ -139,12 +139,12 @@ Partial Public NotInheritable Class ParetoFrm
             ' A mapped index of 0 or above NumVLab is ignored without a redraw.
             If Index <= _barChart.Legend.NumVLab And Index > 0 Then
                 If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
-                    _barChart.Legend.VLab(Index).Show = 0
+                    _barChart.Legend.ValueLabels2(Index).Show = 0
                     ' The panel follows the state of the item just toggled, not whether any item
                     ' in the list stays ticked.
                     CType(GetPanel09(), Control).Enabled = False
                 Else
-                    _barChart.Legend.VLab(Index).Show = 1
+                    _barChart.Legend.ValueLabels2(Index).Show = 1
                     CType(GetPanel09(), Control).Enabled = True
                 End If
                 StartBackgroundRedraw()
@@ -154,10 +154,10 @@ Partial Public NotInheritable Class ParetoFrm
             Index = _intArray3(e.Index + 1)
             If Index <= _barChart.Legend.NumSLab And Index > 0 Then
                 If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
-                    _barChart.Legend.SLab(Index).Show = 0
+                    _barChart.Legend.SymbolLabels(Index).Show = 0
                     CType(GetPanel13(), Control).Enabled = False
                 Else
-                    _barChart.Legend.SLab(Index).Show = 1
+                    _barChart.Legend.SymbolLabels(Index).Show = 1
                     CType(GetPanel13(), Control).Enabled = True
                 End If
                 StartBackgroundRedraw()

@@ -68,21 +68,21 @@ Partial Public NotInheritable Class ParetoFrm
 				' The group list is shown in GroupOrder sequence, so the list position is mapped
 				' to the GLab index before writing.
 				o = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1)
-				_barChart.Legend.GLab(o).TxT.Text = GetTextBox10().Text
+				_barChart.Legend.GroupLabels(o).TxT.Text = GetTextBox10().Text
 			Case GetTextBox1().Name
 				' _intArray4 and _intArray3 map list positions to VLab and SLab indices the same
 				' way GroupOrder does for groups.
-				_barChart.Legend.VLab(_intArray4(ParetoCheckedList02.SelectedIndex + 1)).TxT.Text = GetTextBox1().Text
+				_barChart.Legend.ValueLabels2(_intArray4(ParetoCheckedList02.SelectedIndex + 1)).TxT.Text = GetTextBox1().Text
 			Case GetTextBox2().Name
-				_barChart.Legend.SLab(_intArray3(ParetoCheckedList01.SelectedIndex + 1)).TxT.Text = GetTextBox2().Text
+				_barChart.Legend.SymbolLabels(_intArray3(ParetoCheckedList01.SelectedIndex + 1)).TxT.Text = GetTextBox2().Text
 				'legend ttl text
 			Case ParetoTextBox01.Name
 				r = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1)
-				_barChart.Legend.GLab(r).Title.Text = ParetoTextBox01.Text
+				_barChart.Legend.GroupLabels(r).Title.Text = ParetoTextBox01.Text
 			Case ParetoTextBox02.Name
-				_barChart.Legend.VLab(_intArray4(ParetoCheckedList02.SelectedIndex + 1)).Title.Text = ParetoTextBox02.Text
+				_barChart.Legend.ValueLabels2(_intArray4(ParetoCheckedList02.SelectedIndex + 1)).Title.Text = ParetoTextBox02.Text
 			Case ParetoTextBox03.Name
-				_barChart.Legend.SLab(_intArray3(ParetoCheckedList01.SelectedIndex + 1)).Title.Text = ParetoTextBox03.Text
+				_barChart.Legend.SymbolLabels(_intArray3(ParetoCheckedList01.SelectedIndex + 1)).Title.Text = ParetoTextBox03.Text
 			Case Else
 				' Any other text box only reloads the group list for the selected group.
 				x = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1)
@@ -155,32 +155,32 @@ Partial Public NotInheritable Class ParetoFrm
 			Case ParetoSpinBox01.Name
 				' Entry 0 holds the shared symbol size. The per-item box below writes entries from
 				' index 1 up.
-				_barChart.Legend.SLab(0).SymbolSize = Convert.ToInt32(ParetoSpinBox01.Value)
+				_barChart.Legend.SymbolLabels(0).SymbolSize = Convert.ToInt32(ParetoSpinBox01.Value)
 			Case GetSpinBox11().Name
-				_barChart.Legend.SLab(_intArray3(ParetoCheckedList01.SelectedIndex + 1)).SymbolSize = Convert.ToInt32(GetSpinBox11().Value)
+				_barChart.Legend.SymbolLabels(_intArray3(ParetoCheckedList01.SelectedIndex + 1)).SymbolSize = Convert.ToInt32(GetSpinBox11().Value)
 				'Symbol Size Group
 			Case GetSpinBox01().Name
-				_barChart.Legend.GLab(0).SymbolSize = Convert.ToInt32(GetSpinBox01().Value)
+				_barChart.Legend.GroupLabels(0).SymbolSize = Convert.ToInt32(GetSpinBox01().Value)
 			Case GetSpinBox12().Name
 				i = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1)
-				_barChart.Legend.GLab(i).SymbolSize = Convert.ToInt32(GetSpinBox12().Value)
+				_barChart.Legend.GroupLabels(i).SymbolSize = Convert.ToInt32(GetSpinBox12().Value)
 				'Vertical Spaceing Group
 			Case ParetoSpinBox03.Name
 				j = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1)
-				_barChart.Legend.GLab(j).VerticalSpace = Convert.ToInt32(ParetoSpinBox03.Value)
+				_barChart.Legend.GroupLabels(j).VerticalSpace = Convert.ToInt32(ParetoSpinBox03.Value)
 			Case ParetoSpinBox04.Name
-				_barChart.Legend.VLab(_intArray4(ParetoCheckedList02.SelectedIndex + 1)).VerticalSpace = Convert.ToInt32(ParetoSpinBox04.Value)
+				_barChart.Legend.ValueLabels2(_intArray4(ParetoCheckedList02.SelectedIndex + 1)).VerticalSpace = Convert.ToInt32(ParetoSpinBox04.Value)
 			Case ParetoSpinBox05.Name
-				_barChart.Legend.SLab(_intArray3(ParetoCheckedList01.SelectedIndex + 1)).VerticalSpace = Convert.ToInt32(ParetoSpinBox05.Value)
+				_barChart.Legend.SymbolLabels(_intArray3(ParetoCheckedList01.SelectedIndex + 1)).VerticalSpace = Convert.ToInt32(ParetoSpinBox05.Value)
 				'Symbol Text Width and Length
 			Case GetSpinBox04().Name
-				_barChart.Legend.VLab(0).Width = Convert.ToInt32(GetSpinBox04().Value)
+				_barChart.Legend.ValueLabels2(0).Width = Convert.ToInt32(GetSpinBox04().Value)
 			Case GetSpinBox03().Name
-				_barChart.Legend.VLab(_intArray4(ParetoCheckedList02.SelectedIndex + 1)).Width = Convert.ToInt32(GetSpinBox03().Value)
+				_barChart.Legend.ValueLabels2(_intArray4(ParetoCheckedList02.SelectedIndex + 1)).Width = Convert.ToInt32(GetSpinBox03().Value)
 			Case GetSpinBox05().Name
-				_barChart.Legend.VLab(0).Length = Convert.ToInt32(GetSpinBox05().Value)
+				_barChart.Legend.ValueLabels2(0).Length = Convert.ToInt32(GetSpinBox05().Value)
 			Case GetSpinBox02().Name
-				_barChart.Legend.VLab(_intArray4(ParetoCheckedList02.SelectedIndex + 1)).Length = Convert.ToInt32(GetSpinBox02().Value)
+				_barChart.Legend.ValueLabels2(_intArray4(ParetoCheckedList02.SelectedIndex + 1)).Length = Convert.ToInt32(GetSpinBox02().Value)
 
 				'Extra Margin
 			Case SpinBoxNc1.Name

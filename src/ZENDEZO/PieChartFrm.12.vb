@@ -183,7 +183,7 @@ Partial Public NotInheritable Class PieChartFrm
 			Dim Message As String, Chk As Boolean
 			Message = "Group " + _pieChart.Legend.GroupOrder(I).ToString
 			Chk = True
-			If _pieChart.Legend.GLab(_pieChart.Legend.GroupOrder(I)).Show = False Then Chk = False
+			If _pieChart.Legend.GroupLabels(_pieChart.Legend.GroupOrder(I)).Show = False Then Chk = False
 			GetCheckedListBox12().Items.Add(Message, Chk)
 		Next I
 		GetCheckedListBox12().SelectedIndex = D

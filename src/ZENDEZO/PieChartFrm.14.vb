@@ -269,7 +269,7 @@ Partial Public NotInheritable Class PieChartFrm
         ' This requires a selected row. With SelectedIndex -1, GetItemChecked has no valid row to
         ' read.
         chk = GetCheckedListBox12().GetItemChecked(GetCheckedListBox12().SelectedIndex)
-        gr = _pieChart.Legend.GLab
+        gr = _pieChart.Legend.GroupLabels
 
         ' The row's check state is written back to the group as Show 0 or 1. The group's option
         ' panel is enabled only while the group is shown.

@@ -285,7 +285,7 @@ Partial Public NotInheritable Class PieChartFrm
         NumExtra = _pieChart.Legend.NumVLab
         Dim OverLay(NumExtra) As Reporting.LegendStructures.LegendGroupType
         For I = 0 To _pieChart.Legend.NumVLab
-            OverLay(I) = CType(_pieChart.Legend.VLab(I).Clone, Reporting.LegendStructures.LegendGroupType)
+            OverLay(I) = CType(_pieChart.Legend.ValueLabels2(I).Clone, Reporting.LegendStructures.LegendGroupType)
         Next
 
         '   Change NumLab so that Legend reDim's appropriately.
@@ -293,10 +293,10 @@ Partial Public NotInheritable Class PieChartFrm
         ' Example: NumLines 2 and NumExtraLines 3 give NumVLab 5. Entries 0 to 2 are the lines and
         ' 3 to 5 are the extras. The old array must have at least NumLines + 1 entries for the
         ' copy that follows.
-        ReDim _pieChart.Legend.VLab(_pieChart.Legend.NumVLab)
+        ReDim _pieChart.Legend.ValueLabels2(_pieChart.Legend.NumVLab)
 
         For I = 0 To _pieChart.NumLines
-            _pieChart.Legend.VLab(I) = CType(OverLay(I).Clone, Reporting.LegendStructures.LegendGroupType)
+            _pieChart.Legend.ValueLabels2(I) = CType(OverLay(I).Clone, Reporting.LegendStructures.LegendGroupType)
         Next I
 
         J = _pieChart.NumLines
@@ -311,19 +311,19 @@ Partial Public NotInheritable Class PieChartFrm
 
             J += 1
             If L > 0 Then
-                _pieChart.Legend.VLab(J) = CType(OverLay(L).Clone, Reporting.LegendStructures.LegendGroupType)
+                _pieChart.Legend.ValueLabels2(J) = CType(OverLay(L).Clone, Reporting.LegendStructures.LegendGroupType)
             Else
-                _pieChart.Legend.VLab(J).TxT.SetText(1, MacroLab)
-                _pieChart.Legend.VLab(J).TxT.Activate(1)
-                _pieChart.Legend.VLab(J).Title.SetText(1, Reporting.StringTable.ReadString(50523))
-                _pieChart.Legend.VLab(J).Title.Activate(1)
-                _pieChart.Legend.VLab(J).CustomFont = 0
-                _pieChart.Legend.VLab(J).CustomLabel = 0
-                _pieChart.Legend.VLab(J).CustomLayout = 0
-                _pieChart.Legend.VLab(J).Length = 20
-                _pieChart.Legend.VLab(J).Show = 0
-                _pieChart.Legend.VLab(J).Width = 1
-                _pieChart.Legend.VLab(J).RefLineLabel = MacroLab
+                _pieChart.Legend.ValueLabels2(J).TxT.SetText(1, MacroLab)
+                _pieChart.Legend.ValueLabels2(J).TxT.Activate(1)
+                _pieChart.Legend.ValueLabels2(J).Title.SetText(1, Reporting.StringTable.ReadString(50523))
+                _pieChart.Legend.ValueLabels2(J).Title.Activate(1)
+                _pieChart.Legend.ValueLabels2(J).CustomFont = 0
+                _pieChart.Legend.ValueLabels2(J).CustomLabel = 0
+                _pieChart.Legend.ValueLabels2(J).CustomLayout = 0
+                _pieChart.Legend.ValueLabels2(J).Length = 20
+                _pieChart.Legend.ValueLabels2(J).Show = 0
+                _pieChart.Legend.ValueLabels2(J).Width = 1
+                _pieChart.Legend.ValueLabels2(J).RefLineLabel = MacroLab
             End If
         Next I
 

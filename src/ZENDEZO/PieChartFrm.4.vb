@@ -114,13 +114,13 @@ Partial Public NotInheritable Class PieChartFrm
                     ' second item gives SelectedIndex 1, so GroupOrder(2) is read. With no
                     ' selection, SelectedIndex is -1 and GroupOrder(0) is read.
                     Dim G As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12.SelectedIndex + 1)
-                    PlotRenderer3.SetFlagFromCheckBox(GetCheckBox4, _pieChart.Legend.GLab(G).NewColumn)
+                    PlotRenderer3.SetFlagFromCheckBox(GetCheckBox4, _pieChart.Legend.GroupLabels(G).NewColumn)
                 Case GetCheckBoxNC6.Name
                     Dim G As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12.SelectedIndex + 1)
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBoxNC6, GetPanelNC2, _pieChart.Legend.GLab(G).ShowVertSpace)
+                    PlotRenderer3.ToggleControlAndFlag(GetCheckBoxNC6, GetPanelNC2, _pieChart.Legend.GroupLabels(G).ShowVertSpace)
                 Case GetCheckBoxNC28.Name
                     Dim G As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12.SelectedIndex + 1)
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBoxNC28, GetPanelNC24, _pieChart.Legend.GLab(G).CustomTitle)
+                    PlotRenderer3.ToggleControlAndFlag(GetCheckBoxNC28, GetPanelNC24, _pieChart.Legend.GroupLabels(G).CustomTitle)
                 Case GetCheckBox32.Name
                     ' One checkbox drives two panels and the ShowGroups flag together.
                     PlotRenderer3.SetDualControlsEnabled(GetCheckBox32, GetPanel8, GetLegendGroupsPanel, _pieChart.Legend.ShowGroups)
@@ -140,7 +140,7 @@ Partial Public NotInheritable Class PieChartFrm
                     FillLegendLabelItems(0)
                 Case get_CheckBoxTwo.Name
                     Dim G As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12.SelectedIndex + 1)
-                    PlotRenderer3.ToggleControlAndFlag(get_CheckBoxTwo, get_PanelSeven, _pieChart.Legend.GLab(G).CustomFont)
+                    PlotRenderer3.ToggleControlAndFlag(get_CheckBoxTwo, get_PanelSeven, _pieChart.Legend.GroupLabels(G).CustomFont)
                 Case GetCheckBox16.Name
                     Dim iterator As Integer = GetCheckedList18.SelectedIndex + 1
                     Dim labelType As Enums._CustomLabelType
@@ -161,7 +161,7 @@ Partial Public NotInheritable Class PieChartFrm
                     End Select
                 Case get_CheckBoxOne.Name
                     Dim G As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12.SelectedIndex + 1)
-                    PlotRenderer3.ToggleControlAndFlag(get_CheckBoxOne, GetPanel22, _pieChart.Legend.GLab(G).CustomLabel)
+                    PlotRenderer3.ToggleControlAndFlag(get_CheckBoxOne, GetPanel22, _pieChart.Legend.GroupLabels(G).CustomLabel)
                 Case GetCheckBox12.Name
                     Dim iterator As Integer = GetCheckedList18.SelectedIndex + 1
                     Dim labelType As Enums._CustomLabelType
@@ -177,7 +177,7 @@ Partial Public NotInheritable Class PieChartFrm
                     End Select
                 Case get_CheckBoxThree.Name
                     Dim G As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12.SelectedIndex + 1)
-                    PlotRenderer3.ToggleControlAndFlag(get_CheckBoxThree, get_PanelSix, _pieChart.Legend.GLab(G).CustomLayout)
+                    PlotRenderer3.ToggleControlAndFlag(get_CheckBoxThree, get_PanelSix, _pieChart.Legend.GroupLabels(G).CustomLayout)
                 Case GetCheckBox143.Name
                     Dim iterator As Integer = GetCheckedList18.SelectedIndex + 1
                     Dim labelType As Enums._CustomLabelType
@@ -193,7 +193,7 @@ Partial Public NotInheritable Class PieChartFrm
                     End Select
                 Case GetCheckBox2.Name
                     Dim G As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12.SelectedIndex + 1)
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox2, GetPanel72, _pieChart.Legend.GLab(G).CustomSize)
+                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox2, GetPanel72, _pieChart.Legend.GroupLabels(G).CustomSize)
                 Case GetCheckShowConnectingLines.Name
                     PlotRenderer3.ToggleControlAndFlag(GetCheckShowConnectingLines, GetPanel108, _pieChart.ConnectingLines.ShowGroups)
                     ' Refreshes enabling and refills the connecting-line list from index 0 after

@@ -198,7 +198,7 @@ Namespace ZENDEZO
                     ' write-back.
                     Case ButtonFive.Name
                         _currentCode = 18
-                        AxisHelper.EditTextButton(ButtonFive, _pieChart.Legend.GLab(0).TxT, StringTable.ReadString(49581), _dialogMode)
+                        AxisHelper.EditTextButton(ButtonFive, _pieChart.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), _dialogMode)
                     ' Index 0 of each pie label list (outside labels, values, percents) holds the
                     ' entry edited by these three buttons.
                     Case GetButtonSlot52().Name
@@ -218,19 +218,19 @@ Namespace ZENDEZO
                         SetButton73(DirectCast(Btn, ButtonNC))
                     Case ButtonSeven.Name
                         _currentCode = 19
-                        AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), _pieChart.Legend.GLab(0).TxT, _dialogMode)
+                        AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), _pieChart.Legend.GroupLabels(0).TxT, _dialogMode)
                     Case ButtonSix.Name
                         _currentCode = 20
                         ' List rows are 0-based and the order arrays 1-based, hence the +1. With
                         ' no selection SelectedIndex is -1, which gives 0. GroupOrder maps a row
                         ' to a group number; for example, the third row gives GroupOrder(3).
                         Dim GroupPos As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12().SelectedIndex + 1)
-                        AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & GroupPos.ToString() & StringTable.ReadString(49740), _pieChart.Legend.GLab(GroupPos).TxT, _dialogMode)
+                        AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & GroupPos.ToString() & StringTable.ReadString(49740), _pieChart.Legend.GroupLabels(GroupPos).TxT, _dialogMode)
                     Case GetButtonMain().Name
                         _currentCode = 21
                         Dim GroupPos As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12().SelectedIndex + 1)
                         Btn = GetButtonMain()
-                        AxisHelper.EditTextButton(Btn, _pieChart.Legend.GLab(GroupPos).TxT, StringTable.ReadString(49713) & GroupPos.ToString() & StringTable.ReadString(49767), _dialogMode)
+                        AxisHelper.EditTextButton(Btn, _pieChart.Legend.GroupLabels(GroupPos).TxT, StringTable.ReadString(49713) & GroupPos.ToString() & StringTable.ReadString(49767), _dialogMode)
                         SetButtonMain(DirectCast(Btn, ButtonNC))
                     Case GetButton6().Name
                         _currentCode = 821
@@ -258,12 +258,12 @@ Namespace ZENDEZO
                         _currentCode = 35
                         Dim GroupPos As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12().SelectedIndex + 1)
                         Btn = GetButtonNC32()
-                        AxisHelper.EditTextButton(Btn, _pieChart.Legend.GLab(GroupPos).Title, StringTable.ReadString(50322), _dialogMode)
+                        AxisHelper.EditTextButton(Btn, _pieChart.Legend.GroupLabels(GroupPos).Title, StringTable.ReadString(50322), _dialogMode)
                         SetButtonNC33(DirectCast(Btn, ButtonNC))
                     Case GetButtonNC30().Name
                         _currentCode = 36
                         Dim GroupPos As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12().SelectedIndex + 1)
-                        AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & GroupPos.ToString() & StringTable.ReadString(50403), _pieChart.Legend.GLab(GroupPos).Title, _dialogMode)
+                        AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & GroupPos.ToString() & StringTable.ReadString(50403), _pieChart.Legend.GroupLabels(GroupPos).Title, _dialogMode)
                     Case GetButton113().Name
                         _currentCode = 201
                         Btn = GetButton113()
@@ -352,26 +352,26 @@ Namespace ZENDEZO
                         Dim OldNumVLab As Integer = _pieChart.Legend.NumVLab
                         Dim OldVLab(OldNumVLab) As LegendStructures.LegendGroupType
                         For I As Integer = 0 To _pieChart.Legend.NumVLab
-                            OldVLab(I) = CType(_pieChart.Legend.VLab(I).Clone(), LegendStructures.LegendGroupType)
+                            OldVLab(I) = CType(_pieChart.Legend.ValueLabels2(I).Clone(), LegendStructures.LegendGroupType)
                         Next
                         ' Example: NumLines goes from 2 to 3 with 1 extra line. Old VLab(0..3)
                         ' becomes new VLab(0..4): entries 0..2 are copied, 3 is newly configured,
                         ' and old 3 moves to 4.
                         _pieChart.Legend.NumVLab = _pieChart.NumLines + _pieChart.NumExtraLines
-                        ReDim _pieChart.Legend.VLab(_pieChart.Legend.NumVLab)
+                        ReDim _pieChart.Legend.ValueLabels2(_pieChart.Legend.NumVLab)
                         Dim Nloop As Integer = 0
                         For I As Integer = 0 To _pieChart.NumLines
                             If I < _pieChart.NumLines Then
-                                _pieChart.Legend.VLab(I) = CType(OldVLab(I).Clone(), LegendStructures.LegendGroupType)
+                                _pieChart.Legend.ValueLabels2(I) = CType(OldVLab(I).Clone(), LegendStructures.LegendGroupType)
                             Else
-                                PlotRenderer3.ConfigureLegendGroup(3, _pieChart.NumLines, _pieChart.Legend.VLab(I))
+                                PlotRenderer3.ConfigureLegendGroup(3, _pieChart.NumLines, _pieChart.Legend.ValueLabels2(I))
                             End If
                             Nloop = Nloop + 1
                         Next
                         ' Extra-line labels shift up by one slot to make room for the new line
                         ' label.
                         For I As Integer = 1 To _pieChart.NumExtraLines
-                            _pieChart.Legend.VLab(I + _pieChart.NumLines) = CType(OldVLab(I + _pieChart.NumLines - 1).Clone(), LegendStructures.LegendGroupType)
+                            _pieChart.Legend.ValueLabels2(I + _pieChart.NumLines) = CType(OldVLab(I + _pieChart.NumLines - 1).Clone(), LegendStructures.LegendGroupType)
                         Next
                         ' The new line sits at array index NumLines, which is list row NumLines -
                         ' 1.
@@ -382,7 +382,7 @@ Namespace ZENDEZO
                         ' removed at the same index so the labels stay aligned with the lines.
                         If _pieChart.NumLines > 1 And LineIndex >= 0 Then
                             PlotFormFactory.RemoveArrayItem(_pieChart.NumLines, LineIndex, _pieChart.Line)
-                            PlotFormFactory.RemoveArrayItem(_pieChart.Legend.NumVLab, LineIndex, _pieChart.Legend.VLab)
+                            PlotFormFactory.RemoveArrayItem(_pieChart.Legend.NumVLab, LineIndex, _pieChart.Legend.ValueLabels2)
                             FillLineItems(_pieChart.NumLines - 1)
                         End If
                     Case ButtonTwo.Name
@@ -429,8 +429,8 @@ Namespace ZENDEZO
                         ' The legend symbol label count follows NumRefs, and the new label slot is
                         ' set up as a type-4 legend group.
                         _pieChart.Legend.NumSLab = _pieChart.ExtraSymbols.NumRefs
-                        ReDim Preserve _pieChart.Legend.SLab(_pieChart.ExtraSymbols.NumRefs)
-                        PlotRenderer3.ConfigureLegendGroup(4, _pieChart.ExtraSymbols.NumRefs, _pieChart.Legend.SLab(_pieChart.ExtraSymbols.NumRefs))
+                        ReDim Preserve _pieChart.Legend.SymbolLabels(_pieChart.ExtraSymbols.NumRefs)
+                        PlotRenderer3.ConfigureLegendGroup(4, _pieChart.ExtraSymbols.NumRefs, _pieChart.Legend.SymbolLabels(_pieChart.ExtraSymbols.NumRefs))
                         FillExtraSymbolItems(SymbolIndex)
                     Case Button08.Name
                         Dim SymbolIndex As Integer = GetCheckedListBox18().SelectedIndex + 1
@@ -448,7 +448,7 @@ Namespace ZENDEZO
                             PlotFormFactory.RemoveArrayItem(_pieChart.ExtraSymbols.NumRefs, SymbolIndex, _pieChart.ExtraSymbols.Ref)
                             ' Value is passed the group count captured before the removals began.
                             PlotFormFactory.RemoveArrayItem(NumGroups, SymbolIndex, _pieChart.ExtraSymbols.Value)
-                            PlotFormFactory.RemoveArrayItem(_pieChart.Legend.NumSLab, SymbolIndex, _pieChart.Legend.SLab)
+                            PlotFormFactory.RemoveArrayItem(_pieChart.Legend.NumSLab, SymbolIndex, _pieChart.Legend.SymbolLabels)
                             FillExtraSymbolItems(NewIndex)
                         End If
                     Case Button04.Name

@@ -73,7 +73,7 @@ Partial Public NotInheritable Class PieChartFrm
             Case GetCheckedListBox12().Name
                 ' The check list is 0-based and GroupOrder is 1-based. GroupOrder maps a list
                 ' position to its group in GLab.
-                Dim Good As LegendStructures.LegendGroupType() = _pieChart.Legend.GLab, Ord As Integer() = _pieChart.Legend.GroupOrder, I As Integer = e.Index + 1
+                Dim Good As LegendStructures.LegendGroupType() = _pieChart.Legend.GroupLabels, Ord As Integer() = _pieChart.Legend.GroupOrder, I As Integer = e.Index + 1
                 If e.NewValue = CheckState.Unchecked Then Good(Ord(I)).Show = 0 : GetPanel3().Enabled = False Else Good(Ord(I)).Show = 1 : GetPanel3().Enabled = True
                 StartBackgroundRender()
             Case GetCheckedList18().Name

@@ -45,7 +45,7 @@ Partial Public NotInheritable Class PieChartFrm
                     Case CType(get_TextBoxSix(), Control).Name
                         ' GroupOrder maps the displayed list position to the stored legend group.
                         j = _pieChart.Legend.GroupOrder(GetCheckedListBox12().SelectedIndex + 1)
-                        _pieChart.Legend.GLab(j).TxT.Text = CType(get_TextBoxSix(), TextBox).Text
+                        _pieChart.Legend.GroupLabels(j).TxT.Text = CType(get_TextBoxSix(), TextBox).Text
                     Case CType(GetTextBox10(), Control).Name
                         j = GetCheckedList18().SelectedIndex + 1
                         ResolveLegendLabel(j, aLab, o)
@@ -61,7 +61,7 @@ Partial Public NotInheritable Class PieChartFrm
                         End Select
                     Case CType(GetTextBoxNC26(), Control).Name
                         j = _pieChart.Legend.GroupOrder(GetCheckedListBox12().SelectedIndex + 1)
-                        _pieChart.Legend.GLab(j).Title.Text = CType(GetTextBoxNC26(), TextBox).Text
+                        _pieChart.Legend.GroupLabels(j).Title.Text = CType(GetTextBoxNC26(), TextBox).Text
                     ' Other boxes store no text. They only refill the item lists from the current
                     ' selections.
                     Case Else

@@ -145,17 +145,17 @@ Partial Public NotInheritable Class PieChartFrm
                     _pieChart.LegendLabelsPercents.GLab(0).TxT.ExtraRadius(0) = GetSpinBox68().Value
 
                 Case get_SpinBoxFour().Name
-                    _pieChart.Legend.GLab(0).SymbolSize = get_SpinBoxFour().Value
+                    _pieChart.Legend.GroupLabels(0).SymbolSize = get_SpinBoxFour().Value
 
                 Case GetSpinBoxThird().Name
                     ' The list row is not the group index. GroupOrder maps the 1-based row to the
                     ' group, so the second row edits GLab(GroupOrder(2)).
                     G = _pieChart.Legend.GroupOrder(GetCheckedListBox12().SelectedIndex + 1)
-                    _pieChart.Legend.GLab(G).SymbolSize = GetSpinBoxThird().Value
+                    _pieChart.Legend.GroupLabels(G).SymbolSize = GetSpinBoxThird().Value
 
                 Case GetSpinBoxNC4().Name
                     I = _pieChart.Legend.GroupOrder(GetCheckedListBox12().SelectedIndex + 1)
-                    _pieChart.Legend.GLab(I).VerticalSpace = GetSpinBoxNC4().Value
+                    _pieChart.Legend.GroupLabels(I).VerticalSpace = GetSpinBoxNC4().Value
 
                 Case GetSpinBox322().Name
                     J = GetCheckedList18().SelectedIndex + 1

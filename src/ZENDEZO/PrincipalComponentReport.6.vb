@@ -39,25 +39,25 @@ Partial Public NotInheritable Class PrincipalComponentReport
 				EditIndex = 45
 				SP.Labels.XVar = StringTable.ReadString(1289062) & Format(XVariableIndex, "")
 				SP.Labels.YVar = StringTable.ReadString(1289062) & Format(YVariableIndex, "")
-				SP.Labels.T = OutStr & StringTable.ReadString(1288969)
+				SP.Labels.LabelT = OutStr & StringTable.ReadString(1288969)
 				SP.DataLabelVar = Options.Value9.VarNo
 			Case 2
 				LabelRowIndex = 74
 				EditIndex = 75
 				SP.Labels.XVar = StringTable.ReadString(1289075) & Format(XVariableIndex, "")
 				SP.Labels.YVar = StringTable.ReadString(1289075) & Format(YVariableIndex, "")
-				SP.Labels.T = OutStr & StringTable.ReadString(1288923)
+				SP.Labels.LabelT = OutStr & StringTable.ReadString(1288923)
 				SP.DataLabelVar = CInt(PanelObjects(25).V(0))
 		End Select
 
-		SP.Labels.X = SP.Labels.XVar
-		SP.Labels.Y = SP.Labels.YVar
-		SP.Labels.T1 = ""
-		SP.Labels.T2 = ""
-		SP.Labels.G = StringTable.ReadString(112786)
+		SP.Labels.LabelX = SP.Labels.XVar
+		SP.Labels.LabelY = SP.Labels.YVar
+		SP.Labels.TextLabel1 = ""
+		SP.Labels.TextLabel2 = ""
+		SP.Labels.GroupLabel = StringTable.ReadString(112786)
 
-		SP.OutMsg = StringTable.ReadString(566654) & SP.Labels.X & StringTable.ReadString(536181) & SP.Labels.Y
-		SP.Labels.MakeNames(0, 0, 0)
+		SP.OutMsg = StringTable.ReadString(566654) & SP.Labels.LabelX & StringTable.ReadString(536181) & SP.Labels.LabelY
+		SP.Labels.LoadVariableInfo(0, 0, 0)
 		SP.EditInteractive = CInt(PanelObjects(EditIndex).V(0))
 		Dim PA() As LegendStructures.PlotArrayType
 		SP.PlotSubType = PanelObjects(LabelRowIndex).PlotSubType

@@ -16,7 +16,7 @@ Partial Public NotInheritable Class ProbPlotFrm
                 Case GetComboBox4().Name
                     ' SelectedIndex is zero-based and _groupIndexMap is read from element 1, hence
                     ' the +1. With no selection, SelectedIndex is -1 and element 0 is used.
-                    _probPlot.Legend.TLab(_groupIndexMap(GetCheckedListBox1().SelectedIndex + 1)).TxT.Text = GetComboBox4().Text
+                    _probPlot.Legend.TextLabels(_groupIndexMap(GetCheckedListBox1().SelectedIndex + 1)).TxT.Text = GetComboBox4().Text
                 Case GetComboBoxControl49().Name 'Axis 1
                     _probPlot.Axis(0).Label.Text = GetComboBoxControl49().Text
                 Case GetComboBox022().Name 'Axis 2
@@ -136,10 +136,10 @@ Partial Public NotInheritable Class ProbPlotFrm
                         Case CheckState.Unchecked
                             ' e.Index is zero-based and GroupOrder is read from element 1.
                             ' GroupOrder turns the list position into a group number.
-                            .GLab(.GroupOrder(e.Index + 1)).Show = 0
+                            .GroupLabels(.GroupOrder(e.Index + 1)).Show = 0
                             get_Panel05().Enabled = False
                         Case Else
-                            .GLab(.GroupOrder(e.Index + 1)).Show = 1
+                            .GroupLabels(.GroupOrder(e.Index + 1)).Show = 1
                             get_Panel05().Enabled = True
                     End Select
                 End With
@@ -152,11 +152,11 @@ Partial Public NotInheritable Class ProbPlotFrm
                 If ByteLegGroupNo <= _probPlot.Legend.NumTLab And ByteLegGroupNo > 0 Then
                     Select Case e.NewValue
                         Case CheckState.Unchecked
-                            _probPlot.Legend.TLab(ByteLegGroupNo).Show = 0
+                            _probPlot.Legend.TextLabels(ByteLegGroupNo).Show = 0
                             get_Panel04().Enabled = False
                             GetPanel8().Enabled = False
                         Case Else
-                            _probPlot.Legend.TLab(ByteLegGroupNo).Show = 1
+                            _probPlot.Legend.TextLabels(ByteLegGroupNo).Show = 1
                             get_Panel04().Enabled = True
                             GetPanel8().Enabled = True
                     End Select
@@ -167,10 +167,10 @@ Partial Public NotInheritable Class ProbPlotFrm
                 If ByteLegTotLab <= _probPlot.Legend.NumVLab And ByteLegTotLab > 0 Then
                     Select Case e.NewValue
                         Case CheckState.Unchecked
-                            _probPlot.Legend.VLab(ByteLegTotLab).Show = 0
+                            _probPlot.Legend.ValueLabels2(ByteLegTotLab).Show = 0
                             get_Panel09().Enabled = False
                         Case Else
-                            _probPlot.Legend.VLab(ByteLegTotLab).Show = 1
+                            _probPlot.Legend.ValueLabels2(ByteLegTotLab).Show = 1
                             get_Panel09().Enabled = True
                     End Select
                     StartBackgroundRedraw()
@@ -180,10 +180,10 @@ Partial Public NotInheritable Class ProbPlotFrm
                 If ByteAxis <= _probPlot.Legend.NumSLab And ByteAxis > 0 Then
                     Select Case e.NewValue
                         Case CheckState.Unchecked
-                            _probPlot.Legend.SLab(ByteAxis).Show = 0
+                            _probPlot.Legend.SymbolLabels(ByteAxis).Show = 0
                             get_Panel17().Enabled = False
                         Case Else
-                            _probPlot.Legend.SLab(ByteAxis).Show = 1
+                            _probPlot.Legend.SymbolLabels(ByteAxis).Show = 1
                             get_Panel17().Enabled = True
                     End Select
                     StartBackgroundRedraw()

@@ -51,23 +51,23 @@ Partial Public NotInheritable Class ProbPlotFrm
                     ' position to the GLab index; the second item (SelectedIndex 1) reads
                     ' GroupOrder(2).
                     M1 = _probPlot.Legend.GroupOrder(GetCheckedListBox4().SelectedIndex + 1)
-                    _probPlot.Legend.GLab(M1).TxT.Text = GetTextBox1().Text
+                    _probPlot.Legend.GroupLabels(M1).TxT.Text = GetTextBox1().Text
                 Case GetTextBox12().Name
                     ' _groupIndexMap turns the one-based list position into the TLab index.
-                    _probPlot.Legend.TLab(_groupIndexMap(GetCheckedListBox1().SelectedIndex + 1)).CombiningText = GetTextBox12().Text
+                    _probPlot.Legend.TextLabels(_groupIndexMap(GetCheckedListBox1().SelectedIndex + 1)).CombiningText = GetTextBox12().Text
                 Case get_TextBox01().Name
-                    _probPlot.Legend.VLab(_vLabIndexes(GetCheckedListBox3().SelectedIndex + 1)).TxT.Text = get_TextBox01().Text
+                    _probPlot.Legend.ValueLabels2(_vLabIndexes(GetCheckedListBox3().SelectedIndex + 1)).TxT.Text = get_TextBox01().Text
                 Case GetTextBox2().Name
-                    _probPlot.Legend.SLab(_sLabIndexes(GetCheckedListBox2().SelectedIndex + 1)).TxT.Text = GetTextBox2().Text
+                    _probPlot.Legend.SymbolLabels(_sLabIndexes(GetCheckedListBox2().SelectedIndex + 1)).TxT.Text = GetTextBox2().Text
                 Case GetTextBox22().Name
                     M3 = _probPlot.Legend.GroupOrder(GetCheckedListBox4().SelectedIndex + 1)
-                    _probPlot.Legend.GLab(M3).Title.Text = GetTextBox22().Text
+                    _probPlot.Legend.GroupLabels(M3).Title.Text = GetTextBox22().Text
                 Case GetTextBox3().Name
-                    _probPlot.Legend.TLab(_groupIndexMap(GetCheckedListBox1().SelectedIndex + 1)).Title.Text = GetTextBox3().Text
+                    _probPlot.Legend.TextLabels(_groupIndexMap(GetCheckedListBox1().SelectedIndex + 1)).Title.Text = GetTextBox3().Text
                 Case GetTextBox062().Name
-                    _probPlot.Legend.VLab(_vLabIndexes(GetCheckedListBox3().SelectedIndex + 1)).Title.Text = GetTextBox062().Text
+                    _probPlot.Legend.ValueLabels2(_vLabIndexes(GetCheckedListBox3().SelectedIndex + 1)).Title.Text = GetTextBox062().Text
                 Case GetTextBox11().Name
-                    _probPlot.Legend.SLab(_sLabIndexes(GetCheckedListBox2().SelectedIndex + 1)).Title.Text = GetTextBox11().Text
+                    _probPlot.Legend.SymbolLabels(_sLabIndexes(GetCheckedListBox2().SelectedIndex + 1)).Title.Text = GetTextBox11().Text
                 ' Any other box wired here stores nothing and only refills the list for the
                 ' selected group.
                 Case Else

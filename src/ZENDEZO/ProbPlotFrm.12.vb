@@ -114,31 +114,31 @@ Partial Public NotInheritable Class ProbPlotFrm
 
 			'     CaseII objects need to save values to indicated case to visual properties
 		ElseIf Snam = GetSpinBox122().Name Then
-			With _probPlot.Legend.SLab(0)
+			With _probPlot.Legend.SymbolLabels(0)
 				.SymbolSize = CType(GetSpinBox122(), NumericUpDown).Value
 			End With
 		ElseIf Snam = GetSpinBox11().Name Then
 			' _sLabIndexes maps the shifted list position to an SLab index. SLab(0) is set only by
 			' its own spinner in the branch above.
-			With _probPlot.Legend.SLab(_sLabIndexes(GetCheckedListBox2().SelectedIndex + 1))
+			With _probPlot.Legend.SymbolLabels(_sLabIndexes(GetCheckedListBox2().SelectedIndex + 1))
 				.SymbolSize = CType(GetSpinBox11(), NumericUpDown).Value
 			End With
 
 			'     CaseIII objects need to save group number to indicated case to visual properties
 		ElseIf Snam = GetSpinBox13().Name Then
-			With _probPlot.Legend.GLab(0)
+			With _probPlot.Legend.GroupLabels(0)
 				.SymbolSize = CType(GetSpinBox13(), NumericUpDown).Value
 			End With
 		ElseIf Snam = GetSpinBox013().Name Then
 			' GroupOrder turns the displayed list position into the GLab index, so the edit
 			' reaches the group shown, not the one at that raw position.
 			Ind = _probPlot.Legend.GroupOrder(GetCheckedListBox4().SelectedIndex + 1)
-			With _probPlot.Legend.GLab(Ind)
+			With _probPlot.Legend.GroupLabels(Ind)
 				.SymbolSize = CType(GetSpinBox013(), NumericUpDown).Value
 			End With
 		ElseIf Snam = GetSpinBox1().Name Then
 			i = _probPlot.Legend.GroupOrder(GetCheckedListBox4().SelectedIndex + 1)
-			With _probPlot.Legend.GLab(i)
+			With _probPlot.Legend.GroupLabels(i)
 				.VerticalSpace = CType(GetSpinBox1(), NumericUpDown).Value
 			End With
 
@@ -146,7 +146,7 @@ Partial Public NotInheritable Class ProbPlotFrm
 		ElseIf Snam = GetSpinBox34().Name Then
 			' TLab entries for the selected list item are found through _groupIndexMap. TLab(0)
 			' has its own Width and Length spinners.
-			With _probPlot.Legend.TLab(_groupIndexMap(GetCheckedListBox1().SelectedIndex + 1))
+			With _probPlot.Legend.TextLabels(_groupIndexMap(GetCheckedListBox1().SelectedIndex + 1))
 				.VerticalSpace = CType(GetSpinBox34(), NumericUpDown).Value
 			End With
 
@@ -154,44 +154,44 @@ Partial Public NotInheritable Class ProbPlotFrm
 		ElseIf Snam = GetSpinBox43().Name Then
 			' VLab entries are found through _vLabIndexes. VLab(0) has its own Width and Length
 			' spinners.
-			With _probPlot.Legend.VLab(_vLabIndexes(GetCheckedListBox3().SelectedIndex + 1))
+			With _probPlot.Legend.ValueLabels2(_vLabIndexes(GetCheckedListBox3().SelectedIndex + 1))
 				.VerticalSpace = CType(GetSpinBox43(), NumericUpDown).Value
 			End With
 		ElseIf Snam = GetSpinBox53().Name Then
-			With _probPlot.Legend.SLab(_sLabIndexes(GetCheckedListBox2().SelectedIndex + 1))
+			With _probPlot.Legend.SymbolLabels(_sLabIndexes(GetCheckedListBox2().SelectedIndex + 1))
 				.VerticalSpace = CType(GetSpinBox53(), NumericUpDown).Value
 			End With
 		ElseIf Snam = GetSpinBox5().Name Then
-			With _probPlot.Legend.TLab(0)
+			With _probPlot.Legend.TextLabels(0)
 				.Width = CType(GetSpinBox5(), NumericUpDown).Value
 			End With
 		ElseIf Snam = GetSpinBox23().Name Then
-			With _probPlot.Legend.TLab(_groupIndexMap(GetCheckedListBox1().SelectedIndex + 1))
+			With _probPlot.Legend.TextLabels(_groupIndexMap(GetCheckedListBox1().SelectedIndex + 1))
 				.Width = CType(GetSpinBox23(), NumericUpDown).Value
 			End With
 		ElseIf Snam = GetSpinBox42().Name Then
-			With _probPlot.Legend.TLab(0)
+			With _probPlot.Legend.TextLabels(0)
 				.Length = CType(GetSpinBox42(), NumericUpDown).Value
 			End With
 		ElseIf Snam = GetSpinBox33().Name Then
-			With _probPlot.Legend.TLab(_groupIndexMap(GetCheckedListBox1().SelectedIndex + 1))
+			With _probPlot.Legend.TextLabels(_groupIndexMap(GetCheckedListBox1().SelectedIndex + 1))
 				.Length = CType(GetSpinBox33(), NumericUpDown).Value
 			End With
 
 		ElseIf Snam = SpinBox03.Name Then
-			With _probPlot.Legend.VLab(0)
+			With _probPlot.Legend.ValueLabels2(0)
 				.Width = CType(SpinBox03, NumericUpDown).Value
 			End With
 		ElseIf Snam = SpinBox02.Name Then
-			With _probPlot.Legend.VLab(_vLabIndexes(GetCheckedListBox3().SelectedIndex + 1))
+			With _probPlot.Legend.ValueLabels2(_vLabIndexes(GetCheckedListBox3().SelectedIndex + 1))
 				.Width = CType(SpinBox02, NumericUpDown).Value
 			End With
 		ElseIf Snam = SpinBox04.Name Then
-			With _probPlot.Legend.VLab(0)
+			With _probPlot.Legend.ValueLabels2(0)
 				.Length = CType(SpinBox04, NumericUpDown).Value
 			End With
 		ElseIf Snam = SpinBox01.Name Then
-			With _probPlot.Legend.VLab(_vLabIndexes(GetCheckedListBox3().SelectedIndex + 1))
+			With _probPlot.Legend.ValueLabels2(_vLabIndexes(GetCheckedListBox3().SelectedIndex + 1))
 				.Length = CType(SpinBox01, NumericUpDown).Value
 			End With
 

@@ -148,11 +148,11 @@ Partial Public NotInheritable Class ProbPlotFrm
                 ' The list row is shifted by one into _groupIndexMap to find the TLab entry; with
                 ' no row selected SelectedIndex is -1 and entry 0 of the map is read.
                 N = _groupIndexMap(GetCheckedListBox1().SelectedIndex + 1)
-                _probPlot.Legend.TLab(N).ShowSymbols = GetComboBox16().SelectedIndex
+                _probPlot.Legend.TextLabels(N).ShowSymbols = GetComboBox16().SelectedIndex
 
             Case GetComboBox22().Name
                 i = _groupIndexMap(GetCheckedListBox1().SelectedIndex + 1)
-                _probPlot.Legend.TLab(i).LabelOrder = GetComboBox22().SelectedIndex
+                _probPlot.Legend.TextLabels(i).LabelOrder = GetComboBox22().SelectedIndex
 
             Case GetComboBox43().Name
                 _probPlot.Legend.EntryDirection = GetComboBox43().SelectedIndex

@@ -159,61 +159,61 @@ Partial Public NotInheritable Class ProbPlotFrm
 
         With _probPlot.Legend
             If Check = False Then
-                .GLab(GroupOrder).Show = 0
+                .GroupLabels(GroupOrder).Show = 0
                 get_Panel05().Enabled = False
             Else
-                .GLab(GroupOrder).Show = 1
+                .GroupLabels(GroupOrder).Show = 1
                 get_Panel05().Enabled = True
             End If
 
-            If .GLab(GroupOrder).CustomFont = 0 Then
+            If .GroupLabels(GroupOrder).CustomFont = 0 Then
                 GetCheckBox2().Checked = False
             Else
                 GetCheckBox2().Checked = True
             End If
 
-            If .GLab(GroupOrder).CustomLabel = 0 Then
+            If .GroupLabels(GroupOrder).CustomLabel = 0 Then
                 GetCheckBox13().Checked = False
             Else
                 GetCheckBox13().Checked = True
             End If
 
-            If .GLab(GroupOrder).CustomLayout = 0 Then
+            If .GroupLabels(GroupOrder).CustomLayout = 0 Then
                 GetCheckBox33().Checked = False
             Else
                 GetCheckBox33().Checked = True
             End If
 
-            If .GLab(GroupOrder).CustomTitle = 0 Then
+            If .GroupLabels(GroupOrder).CustomTitle = 0 Then
                 GetCheckBox9().Checked = False
             Else
                 GetCheckBox9().Checked = True
             End If
 
-            If .GLab(GroupOrder).CustomSize = 0 Then
+            If .GroupLabels(GroupOrder).CustomSize = 0 Then
                 GetCheckBox32().Checked = False
             Else
                 GetCheckBox32().Checked = True
             End If
 
-            If .GLab(GroupOrder).NewColumn = 0 Then
+            If .GroupLabels(GroupOrder).NewColumn = 0 Then
                 GetCheckBox12().Checked = False
             Else
                 GetCheckBox12().Checked = True
             End If
 
-            If .GLab(GroupOrder).ShowVertSpace = 0 Then
+            If .GroupLabels(GroupOrder).ShowVertSpace = 0 Then
                 GetCheckBox5().Checked = False
             Else
                 GetCheckBox5().Checked = True
             End If
 
-            GetTextBox1().Text = .GLab(GroupOrder).TxT.Text
-            GetTextBox22().Text = .GLab(GroupOrder).Title.Text
+            GetTextBox1().Text = .GroupLabels(GroupOrder).TxT.Text
+            GetTextBox22().Text = .GroupLabels(GroupOrder).Title.Text
             ' NumericUpDown.Value throws if the stored size or spacing is outside the spin box's
             ' Minimum to Maximum range.
-            GetSpinBox013().Value = .GLab(GroupOrder).SymbolSize
-            GetSpinBox1().Value = .GLab(GroupOrder).VerticalSpace
+            GetSpinBox013().Value = .GroupLabels(GroupOrder).SymbolSize
+            GetSpinBox1().Value = .GroupLabels(GroupOrder).VerticalSpace
         End With
 
     End Sub
@@ -316,72 +316,72 @@ Partial Public NotInheritable Class ProbPlotFrm
             With _probPlot.Legend
                 r = N
                 If m = False Then
-                    .TLab(r).Show = 0
+                    .TextLabels(r).Show = 0
                     get_Panel04().Enabled = False
                     GetPanel8().Enabled = False
                 Else
-                    .TLab(r).Show = 1
+                    .TextLabels(r).Show = 1
                     get_Panel04().Enabled = True
                     GetPanel8().Enabled = True
                 End If
 
-                If .TLab(r).ShowByGroups = 0 Then
+                If .TextLabels(r).ShowByGroups = 0 Then
                     GetCheckBox1().Checked = False
                 Else
                     GetCheckBox1().Checked = True
                 End If
 
-                If .TLab(r).CustomFont = 0 Then
+                If .TextLabels(r).CustomFont = 0 Then
                     GetCheckBox53().Checked = False
                 Else
                     GetCheckBox53().Checked = True
                 End If
 
-                If .TLab(r).CustomLayout = 0 Then
+                If .TextLabels(r).CustomLayout = 0 Then
                     GetCheckBox43().Checked = False
                 Else
                     GetCheckBox43().Checked = True
                 End If
 
-                If .TLab(r).CustomTitle = 0 Then
+                If .TextLabels(r).CustomTitle = 0 Then
                     GetCheckBox023().Checked = False
                 Else
                     GetCheckBox023().Checked = True
                 End If
 
-                If .TLab(r).CustomWidth = 0 Then
+                If .TextLabels(r).CustomWidth = 0 Then
                     GetCheckBox72().Checked = False
                 Else
                     GetCheckBox72().Checked = True
                 End If
 
-                If .TLab(r).CustomLength = 0 Then
+                If .TextLabels(r).CustomLength = 0 Then
                     GetCheckBox62().Checked = False
                 Else
                     GetCheckBox62().Checked = True
                 End If
 
-                GetComboBox16().SelectedIndex = .TLab(r).ShowSymbols
-                GetComboBox22().SelectedIndex = .TLab(r).LabelOrder
-                GetTextBox12().Text = .TLab(r).CombiningText
+                GetComboBox16().SelectedIndex = .TextLabels(r).ShowSymbols
+                GetComboBox22().SelectedIndex = .TextLabels(r).LabelOrder
+                GetTextBox12().Text = .TextLabels(r).CombiningText
 
-                If .TLab(r).NewColumn = 0 Then
+                If .TextLabels(r).NewColumn = 0 Then
                     GetCheckBox42().Checked = False
                 Else
                     GetCheckBox42().Checked = True
                 End If
 
-                If .TLab(r).ShowVertSpace = 0 Then
+                If .TextLabels(r).ShowVertSpace = 0 Then
                     GetCheckBox6().Checked = False
                 Else
                     GetCheckBox6().Checked = True
                 End If
 
-                GetTextBox3().Text = .TLab(r).Title.Text
-                GetComboBox4().Text = .TLab(r).TxT.Text
-                GetSpinBox23().Value = .TLab(r).Width
-                GetSpinBox33().Value = .TLab(r).Length
-                GetSpinBox34().Value = .TLab(r).VerticalSpace
+                GetTextBox3().Text = .TextLabels(r).Title.Text
+                GetComboBox4().Text = .TextLabels(r).TxT.Text
+                GetSpinBox23().Value = .TextLabels(r).Width
+                GetSpinBox33().Value = .TextLabels(r).Length
+                GetSpinBox34().Value = .TextLabels(r).VerticalSpace
                 StartBackgroundRedraw()
             End With
         End If
@@ -401,7 +401,7 @@ Partial Public NotInheritable Class ProbPlotFrm
         ' Unmapped (0) or out-of-range indexes load nothing, and the controls keep the previous
         ' label's values.
         If N <= _probPlot.Legend.NumVLab And N > 0 Then
-            With _probPlot.Legend.VLab(N)
+            With _probPlot.Legend.ValueLabels2(N)
                 ' Here the panel follows the stored Show flag, and nothing is written back from
                 ' the list.
                 If .Show = 0 Then
@@ -474,7 +474,7 @@ Partial Public NotInheritable Class ProbPlotFrm
 
         N = _sLabIndexes(m + 1)
         If N <= _probPlot.Legend.NumSLab And N > 0 Then
-            With _probPlot.Legend.SLab(N)
+            With _probPlot.Legend.SymbolLabels(N)
                 If r = False Then
                     .Show = 0
                     get_Panel17().Enabled = False

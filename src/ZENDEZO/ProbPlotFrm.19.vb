@@ -109,7 +109,7 @@ Partial Public NotInheritable Class ProbPlotFrm
 			If _probPlot.Line(i).Active = 1 Then
 				count = count + 1
 				_vLabIndexes(count) = i
-				If _probPlot.Legend.VLab(i).Show = 0 Then
+				If _probPlot.Legend.ValueLabels2(i).Show = 0 Then
 					t = False
 				Else
 					t = True
@@ -121,12 +121,12 @@ Partial Public NotInheritable Class ProbPlotFrm
 		For i = _probPlot.NumLines + 1 To _probPlot.Legend.NumVLab
 			count = count + 1
 			_vLabIndexes(count) = i
-			If _probPlot.Legend.VLab(i).Show = 0 Then
+			If _probPlot.Legend.ValueLabels2(i).Show = 0 Then
 				t = False
 			Else
 				t = True
 			End If
-			GetCheckedListBox3().Items.Add(_probPlot.Legend.VLab(i).RefLineLabel, t)
+			GetCheckedListBox3().Items.Add(_probPlot.Legend.ValueLabels2(i).RefLineLabel, t)
 		Next
 
 		' The first entry is selected whenever the list is not empty, whatever SelectedIndex was
@@ -165,7 +165,7 @@ Partial Public NotInheritable Class ProbPlotFrm
 		For i = 1 To _probPlot.Legend.NumGLab
 			txt = StringTable.ReadString(62041) & _probPlot.Legend.GroupOrder(i).ToString
 			t = True
-			If _probPlot.Legend.GLab(_probPlot.Legend.GroupOrder(i)).Show = 0 Then t = False
+			If _probPlot.Legend.GroupLabels(_probPlot.Legend.GroupOrder(i)).Show = 0 Then t = False
 			GetCheckedListBox4().Items.Add(txt, t)
 		Next 
 		GetCheckedListBox4().SelectedIndex = SelectedIndex
@@ -202,7 +202,7 @@ Partial Public NotInheritable Class ProbPlotFrm
 			If _probPlot.ExtraSymbols.Ref(Lines).Active <> 0 Then
 				count = count + 1
 				_sLabIndexes(count) = Lines
-				If _probPlot.Legend.SLab(Lines).Show = 0 Then
+				If _probPlot.Legend.SymbolLabels(Lines).Show = 0 Then
 					t = False
 				Else
 					t = True

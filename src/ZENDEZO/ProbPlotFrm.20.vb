@@ -340,7 +340,7 @@ Partial Public NotInheritable Class ProbPlotFrm
             ' _groupIndexMap is 1-based: slot k holds the line code (1 regression, 2 residual, 3
             ' confidence, 4 connecting) of list row k-1. It needs at least five slots.
             _groupIndexMap(ComboInd) = 1
-            If _probPlot.Legend.TLab(_groupIndexMap(ComboInd)).Show = False Then
+            If _probPlot.Legend.TextLabels(_groupIndexMap(ComboInd)).Show = False Then
                 NewLine = False
             Else
                 NewLine = True
@@ -350,7 +350,7 @@ Partial Public NotInheritable Class ProbPlotFrm
         If _probPlot.ResidLine.Active <> ActiveType.No Then
             ComboInd = ComboInd + 1
             _groupIndexMap(ComboInd) = 2
-            If _probPlot.Legend.TLab(_groupIndexMap(ComboInd)).Show = False Then
+            If _probPlot.Legend.TextLabels(_groupIndexMap(ComboInd)).Show = False Then
                 NewLine = False
             Else
                 NewLine = True
@@ -360,7 +360,7 @@ Partial Public NotInheritable Class ProbPlotFrm
         If _probPlot.ConfLineIndicator.Active <> ActiveType.No Then
             ComboInd = ComboInd + 1
             _groupIndexMap(ComboInd) = 3
-            If _probPlot.Legend.TLab(_groupIndexMap(ComboInd)).Show = False Then
+            If _probPlot.Legend.TextLabels(_groupIndexMap(ComboInd)).Show = False Then
                 NewLine = False
             Else
                 NewLine = True
@@ -372,7 +372,7 @@ Partial Public NotInheritable Class ProbPlotFrm
         If _probPlot.ConnLine.Active <> ActiveType.No Then
             ComboInd = ComboInd + 1
             _groupIndexMap(ComboInd) = 4
-            If _probPlot.Legend.TLab(_groupIndexMap(ComboInd)).Show = False Then
+            If _probPlot.Legend.TextLabels(_groupIndexMap(ComboInd)).Show = False Then
                 NewLine = False
             Else
                 NewLine = True
@@ -438,7 +438,7 @@ Partial Public NotInheritable Class ProbPlotFrm
 
         ' Preserve keeps existing symbol labels. The array ends at index NumRefs, matching
         ' NumSLab.
-        ReDim Preserve _probPlot.Legend.SLab(_probPlot.ExtraSymbols.NumRefs)
+        ReDim Preserve _probPlot.Legend.SymbolLabels(_probPlot.ExtraSymbols.NumRefs)
 
         PopulateRefSymbolList(Select1)
 
@@ -486,18 +486,18 @@ Partial Public NotInheritable Class ProbPlotFrm
 
 
         For i = 0 To _probPlot.Legend.NumVLab
-            IN1(i) = _probPlot.Legend.VLab(i).Clone
+            IN1(i) = _probPlot.Legend.ValueLabels2(i).Clone
         Next
 
         ' Example: NumLines 2 and NumExtraLines 3 give NumVLab 5, so VLab runs 0..5 and the extra
         ' lines take slots 3, 4 and 5.
         _probPlot.Legend.NumVLab = _probPlot.NumLines + _probPlot.NumExtraLines
         ' ReDim without Preserve discards the old entries, so they are copied into IN1 first.
-        ReDim _probPlot.Legend.VLab(_probPlot.Legend.NumVLab)
+        ReDim _probPlot.Legend.ValueLabels2(_probPlot.Legend.NumVLab)
 
         ' Requires the old NumVLab to be at least NumLines, or IN1(j) is out of range.
         For j = 0 To _probPlot.NumLines
-            _probPlot.Legend.VLab(j) = IN1(j).Clone
+            _probPlot.Legend.ValueLabels2(j) = IN1(j).Clone
         Next
 
 
@@ -518,11 +518,11 @@ Partial Public NotInheritable Class ProbPlotFrm
             Next h
             tly = tly + 1
             If ind > 0 Then
-                _probPlot.Legend.VLab(tly) = IN1(ind).Clone
+                _probPlot.Legend.ValueLabels2(tly) = IN1(ind).Clone
             Else
                 ' An extra line with no earlier entry gets a hidden default label titled from the
                 ' string table.
-                With _probPlot.Legend.VLab(tly)
+                With _probPlot.Legend.ValueLabels2(tly)
                     .TxT.Tx(1) = pannlab
                     .TxT.ResetFont(1)
                     .Title.Tx(1) = StringTable.ReadString(50523)

@@ -399,7 +399,7 @@ Partial Public NotInheritable Class ProbPlotFrm
                     ' own flags.
                     Dim grp As Integer = _probPlot.Legend.GroupOrder(GetCheckedListBox4().SelectedIndex + 1)
                     chk = GetCheckBox12()
-                    PlotRenderer3.SetFlagFromCheckBox(chk, _probPlot.Legend.GLab(grp).NewColumn)
+                    PlotRenderer3.SetFlagFromCheckBox(chk, _probPlot.Legend.GroupLabels(grp).NewColumn)
                     SetCheckBox14(CType(chk, CheckBoxNC))
                 Case GetCheckBox42().Name
                     ' Uses the same plus-one shift on CheckedListBox1. _groupIndexMap turns the
@@ -407,21 +407,21 @@ Partial Public NotInheritable Class ProbPlotFrm
                     ' selected at the moment of the click.
                     Dim tIdx As Integer = _groupIndexMap(GetCheckedListBox1().SelectedIndex + 1)
                     chk = GetCheckBox42()
-                    PlotRenderer3.SetFlagFromCheckBox(chk, _probPlot.Legend.TLab(tIdx).NewColumn)
+                    PlotRenderer3.SetFlagFromCheckBox(chk, _probPlot.Legend.TextLabels(tIdx).NewColumn)
                     SetCheckBox4(CType(chk, CheckBoxNC))
                 Case GetCheckBox4().Name
                     ' Uses the same plus-one shift on CheckedListBox3. _vLabIndexes gives the VLab
                     ' index of the selected entry.
                     Dim vIdx As Integer = _vLabIndexes(GetCheckedListBox3().SelectedIndex + 1)
                     chk = GetCheckBox4()
-                    PlotRenderer3.SetFlagFromCheckBox(chk, _probPlot.Legend.VLab(vIdx).NewColumn)
+                    PlotRenderer3.SetFlagFromCheckBox(chk, _probPlot.Legend.ValueLabels2(vIdx).NewColumn)
                     SetCheckBox42(CType(chk, CheckBoxNC))
                 Case GetCheckBox52().Name
                     ' Uses the same plus-one shift on CheckedListBox2. _sLabIndexes gives the SLab
                     ' index of the selected entry.
                     Dim sIdx As Integer = _sLabIndexes(GetCheckedListBox2().SelectedIndex + 1)
                     chk = GetCheckBox52()
-                    PlotRenderer3.SetFlagFromCheckBox(chk, _probPlot.Legend.SLab(sIdx).NewColumn)
+                    PlotRenderer3.SetFlagFromCheckBox(chk, _probPlot.Legend.SymbolLabels(sIdx).NewColumn)
                     SetCheckBox53(CType(chk, CheckBoxNC))
                 Case GetCheckBox5().Name
                     ' GLab settings always go through GroupOrder with CheckedListBox4, as in the
@@ -430,56 +430,56 @@ Partial Public NotInheritable Class ProbPlotFrm
                     Dim grp As Integer = _probPlot.Legend.GroupOrder(GetCheckedListBox4().SelectedIndex + 1)
                     chk = GetCheckBox5()
                     pan = GetPanel4()
-                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.GLab(grp).ShowVertSpace)
+                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.GroupLabels(grp).ShowVertSpace)
                     SetPanel42(CType(pan, PanelNC))
                     SetCheckBox52(CType(chk, CheckBoxNC))
                 Case GetCheckBox6().Name
                     Dim tIdx As Integer = _groupIndexMap(GetCheckedListBox1().SelectedIndex + 1)
                     chk = GetCheckBox6()
                     pan = GetPanel53()
-                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.TLab(tIdx).ShowVertSpace)
+                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.TextLabels(tIdx).ShowVertSpace)
                     SetPanel52(CType(pan, PanelNC))
                     SetCheckBox63(CType(chk, CheckBoxNC))
                 Case GetCheckBox7().Name
                     Dim vIdx As Integer = _vLabIndexes(GetCheckedListBox3().SelectedIndex + 1)
                     chk = GetCheckBox7()
                     pan = GetPanel62()
-                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.VLab(vIdx).ShowVertSpace)
+                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.ValueLabels2(vIdx).ShowVertSpace)
                     SetPanel6(CType(pan, PanelNC))
                     SetCheckBox72(CType(chk, CheckBoxNC))
                 Case GetCheckBox8().Name
                     Dim sIdx As Integer = _sLabIndexes(GetCheckedListBox2().SelectedIndex + 1)
                     chk = GetCheckBox8()
                     pan = GetPanel72()
-                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.SLab(sIdx).ShowVertSpace)
+                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.SymbolLabels(sIdx).ShowVertSpace)
                     SetPanel7(CType(pan, PanelNC))
                     SetCheckBox8(CType(chk, CheckBoxNC))
                 Case GetCheckBox9().Name
                     Dim grp As Integer = _probPlot.Legend.GroupOrder(GetCheckedListBox4().SelectedIndex + 1)
                     chk = GetCheckBox9()
                     pan = GetPanel10()
-                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.GLab(grp).CustomTitle)
+                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.GroupLabels(grp).CustomTitle)
                     SetPanel102(CType(pan, PanelNC))
                     SetCheckBox9(CType(chk, CheckBoxNC))
                 Case GetCheckBox023().Name
                     Dim tIdx As Integer = _groupIndexMap(GetCheckedListBox1().SelectedIndex + 1)
                     chk = GetCheckBox023()
                     pan = GetPanel112()
-                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.TLab(tIdx).CustomTitle)
+                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.TextLabels(tIdx).CustomTitle)
                     SetPanel11(CType(pan, PanelNC))
                     SetCheckBox02(CType(chk, CheckBoxNC))
                 Case GetCheckBox07().Name
                     Dim vIdx As Integer = _vLabIndexes(GetCheckedListBox3().SelectedIndex + 1)
                     chk = GetCheckBox07()
                     pan = GetPanel033()
-                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.VLab(vIdx).CustomTitle)
+                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.ValueLabels2(vIdx).CustomTitle)
                     SetPanel032(CType(pan, PanelNC))
                     SetCheckBox07(CType(chk, CheckBoxNC))
                 Case GetCheckBox122().Name
                     Dim sIdx As Integer = _sLabIndexes(GetCheckedListBox2().SelectedIndex + 1)
                     chk = GetCheckBox122()
                     pan = GetPanel082()
-                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.SLab(sIdx).CustomTitle)
+                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.SymbolLabels(sIdx).CustomTitle)
                     SetPanel08(CType(pan, PanelNC))
                     SetCheckBox12(CType(chk, CheckBoxNC))
                 Case GetCheckBox63().Name
@@ -498,28 +498,28 @@ Partial Public NotInheritable Class ProbPlotFrm
                     Dim grp As Integer = _probPlot.Legend.GroupOrder(GetCheckedListBox4().SelectedIndex + 1)
                     chk = GetCheckBox2()
                     pan = GetPanel11()
-                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.GLab(grp).CustomFont)
+                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.GroupLabels(grp).CustomFont)
                     SetPanel112(CType(pan, PanelNC))
                     SetCheckBox22(CType(chk, CheckBoxNC))
                 Case GetCheckBox13().Name
                     Dim grp As Integer = _probPlot.Legend.GroupOrder(GetCheckedListBox4().SelectedIndex + 1)
                     chk = GetCheckBox13()
                     pan = GetPanel122()
-                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.GLab(grp).CustomLabel)
+                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.GroupLabels(grp).CustomLabel)
                     SetPanel122(CType(pan, PanelNC))
                     SetCheckBox1(CType(chk, CheckBoxNC))
                 Case GetCheckBox33().Name
                     Dim grp As Integer = _probPlot.Legend.GroupOrder(GetCheckedListBox4().SelectedIndex + 1)
                     chk = GetCheckBox33()
                     pan = GetPanel102()
-                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.GLab(grp).CustomLayout)
+                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.GroupLabels(grp).CustomLayout)
                     SetPanel10(CType(pan, PanelNC))
                     SetCheckBox32(CType(chk, CheckBoxNC))
                 Case GetCheckBox32().Name
                     Dim grp As Integer = _probPlot.Legend.GroupOrder(GetCheckedListBox4().SelectedIndex + 1)
                     chk = GetCheckBox32()
                     pan = GetPanel42()
-                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.GLab(grp).CustomSize)
+                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.GroupLabels(grp).CustomSize)
                     SetPanel4(CType(pan, PanelNC))
                     SetCheckBox33(CType(chk, CheckBoxNC))
                 Case GetCheckBox53().Name
@@ -528,84 +528,84 @@ Partial Public NotInheritable Class ProbPlotFrm
                     ' Panel03 is read and written as a field here rather than through a getter and
                     ' setter pair. The same value is passed in and stored back.
                     pan = Panel03
-                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.TLab(tIdx).CustomFont)
+                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.TextLabels(tIdx).CustomFont)
                     Panel03 = CType(pan, PanelNC)
                     SetCheckBox5(CType(chk, CheckBoxNC))
                 Case GetCheckBox1().Name
                     Dim tIdx As Integer = _groupIndexMap(GetCheckedListBox1().SelectedIndex + 1)
                     chk = GetCheckBox1()
                     pan = GetPanel1()
-                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.TLab(tIdx).ShowByGroups)
+                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.TextLabels(tIdx).ShowByGroups)
                     SetPanel14(CType(pan, PanelNC))
                     SetCheckBox13(CType(chk, CheckBoxNC))
                 Case GetCheckBox43().Name
                     Dim tIdx As Integer = _groupIndexMap(GetCheckedListBox1().SelectedIndex + 1)
                     chk = GetCheckBox43()
                     pan = Panel02
-                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.TLab(tIdx).CustomLayout)
+                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.TextLabels(tIdx).CustomLayout)
                     Panel02 = CType(pan, PanelNC)
                     SetCheckBox43(CType(chk, CheckBoxNC))
                 Case GetCheckBox72().Name
                     Dim tIdx As Integer = _groupIndexMap(GetCheckedListBox1().SelectedIndex + 1)
                     chk = GetCheckBox72()
                     pan = GetPanel14()
-                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.TLab(tIdx).CustomWidth)
+                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.TextLabels(tIdx).CustomWidth)
                     Panel01 = CType(pan, PanelNC)
                     SetCheckBox73(CType(chk, CheckBoxNC))
                 Case GetCheckBox62().Name
                     Dim tIdx As Integer = _groupIndexMap(GetCheckedListBox1().SelectedIndex + 1)
                     chk = GetCheckBox62()
                     pan = GetPanel132()
-                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.TLab(tIdx).CustomLength)
+                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.TextLabels(tIdx).CustomLength)
                     SetPanel132(CType(pan, PanelNC))
                     SetCheckBox6(CType(chk, CheckBoxNC))
                 Case CheckBox04.Name
                     Dim vIdx As Integer = _vLabIndexes(GetCheckedListBox3().SelectedIndex + 1)
                     chk = CheckBox04
                     pan = Panel13
-                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.VLab(vIdx).CustomFont)
+                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.ValueLabels2(vIdx).CustomFont)
                     Panel13 = CType(pan, PanelNC)
                     CheckBox04 = CType(chk, CheckBoxNC)
                 Case CheckBox03.Name
                     Dim vIdx As Integer = _vLabIndexes(GetCheckedListBox3().SelectedIndex + 1)
                     chk = CheckBox03
                     pan = Panel12
-                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.VLab(vIdx).CustomLayout)
+                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.ValueLabels2(vIdx).CustomLayout)
                     Panel12 = CType(pan, PanelNC)
                     CheckBox03 = CType(chk, CheckBoxNC)
                 Case CheckBox02.Name
                     Dim vIdx As Integer = _vLabIndexes(GetCheckedListBox3().SelectedIndex + 1)
                     chk = CheckBox02
                     pan = Panel11
-                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.VLab(vIdx).CustomWidth)
+                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.ValueLabels2(vIdx).CustomWidth)
                     Panel11 = CType(pan, PanelNC)
                     CheckBox02 = CType(chk, CheckBoxNC)
                 Case CheckBox01.Name
                     Dim vIdx As Integer = _vLabIndexes(GetCheckedListBox3().SelectedIndex + 1)
                     chk = CheckBox01
                     pan = Panel10
-                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.VLab(vIdx).CustomLength)
+                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.ValueLabels2(vIdx).CustomLength)
                     Panel10 = CType(pan, PanelNC)
                     CheckBox01 = CType(chk, CheckBoxNC)
                 Case CheckBox06.Name
                     Dim sIdx As Integer = _sLabIndexes(GetCheckedListBox2().SelectedIndex + 1)
                     chk = CheckBox06
                     pan = Panel19
-                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.SLab(sIdx).CustomFont)
+                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.SymbolLabels(sIdx).CustomFont)
                     Panel19 = CType(pan, PanelNC)
                     CheckBox06 = CType(chk, CheckBoxNC)
                 Case CheckBox05.Name
                     Dim sIdx As Integer = _sLabIndexes(GetCheckedListBox2().SelectedIndex + 1)
                     chk = CheckBox05
                     pan = Panel18
-                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.SLab(sIdx).CustomLayout)
+                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.SymbolLabels(sIdx).CustomLayout)
                     Panel18 = CType(pan, PanelNC)
                     CheckBox05 = CType(chk, CheckBoxNC)
                 Case GetCheckBox73().Name
                     Dim sIdx As Integer = _sLabIndexes(GetCheckedListBox2().SelectedIndex + 1)
                     chk = GetCheckBox73()
                     pan = GetPanel63()
-                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.SLab(sIdx).CustomSize)
+                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.Legend.SymbolLabels(sIdx).CustomSize)
                     SetPanel63(CType(pan, PanelNC))
                     SetCheckBox7(CType(chk, CheckBoxNC))
                 Case GetCheckBoxControl19().Name

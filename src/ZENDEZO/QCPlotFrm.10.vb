@@ -25,7 +25,7 @@ Partial Public NotInheritable Class QCPlotFrm
         If ComboName = GetComboBoxNc4().Name Then  ' Check which combo being changed
             ' List positions are zero-based while legend arrays start at 1, hence the +1. With no
             ' item selected, SelectedIndex is -1 and element 0 of the map is read.
-            Plot.Legend.TLab(_labelIndexMap(GetCheckedListBox1().SelectedIndex + 1)).TxT.Text = GetComboBoxNc4().Text
+            Plot.Legend.TextLabels(_labelIndexMap(GetCheckedListBox1().SelectedIndex + 1)).TxT.Text = GetComboBoxNc4().Text
 
         ElseIf ComboName = GetComboBox31().Name Then
             Plot.Axis(0).Label.Text = GetComboBox31().Text
@@ -186,11 +186,11 @@ Partial Public NotInheritable Class QCPlotFrm
                 ' read from NewValue, not from the list.
                 If eventArgs.NewValue = System.Windows.Forms.CheckState.Unchecked Then
                     ' GroupOrder turns the list position into the GLab index.
-                    .Legend.GLab(.Legend.GroupOrder(eventArgs.Index + 1)).Show = 0
+                    .Legend.GroupLabels(.Legend.GroupOrder(eventArgs.Index + 1)).Show = 0
                     ' The group edit panel is enabled only while the group is shown.
                     GetPanelNc11().Enabled = False
                 Else
-                    .Legend.GLab(.Legend.GroupOrder(eventArgs.Index + 1)).Show = 1
+                    .Legend.GroupLabels(.Legend.GroupOrder(eventArgs.Index + 1)).Show = 1
                     GetPanelNc11().Enabled = True
                 End If
                 RunPlotWorker()
@@ -203,10 +203,10 @@ Partial Public NotInheritable Class QCPlotFrm
             If K <= Plot.Legend.NumTLab And K > 0 Then     ' Stops checking when not ready
                 With Plot.Legend
                     If eventArgs.NewValue = System.Windows.Forms.CheckState.Unchecked Then
-                        .TLab(K).Show = 0
+                        .TextLabels(K).Show = 0
                         GetPanelNc10().Enabled = False
                     Else
-                        .TLab(K).Show = 1
+                        .TextLabels(K).Show = 1
                         GetPanelNc10().Enabled = True
                     End If
                     RunPlotWorker()
@@ -218,10 +218,10 @@ Partial Public NotInheritable Class QCPlotFrm
             If Kvert <= Plot.Legend.NumVLab And Kvert > 0 Then     ' Stops checking when not ready
                 With Plot.Legend
                     If eventArgs.NewValue = System.Windows.Forms.CheckState.Unchecked Then
-                        .VLab(Kvert).Show = 0
+                        .ValueLabels2(Kvert).Show = 0
                         GetPanelNC3().Enabled = False
                     Else
-                        .VLab(Kvert).Show = 1
+                        .ValueLabels2(Kvert).Show = 1
                         GetPanelNC3().Enabled = True
                     End If
                     RunPlotWorker()
@@ -234,12 +234,12 @@ Partial Public NotInheritable Class QCPlotFrm
             If KSym <= Plot.Legend.NumSLab And KSym > 0 Then     ' Stops checking when not ready
                 With Plot.Legend
                     If eventArgs.NewValue = System.Windows.Forms.CheckState.Unchecked Then
-                        .SLab(KSym).Show = 0
+                        .SymbolLabels(KSym).Show = 0
                         ' VB names are not case-sensitive, so this is the same panel the group
                         ' list toggles.
                         GetPanelNC11().Enabled = False
                     Else
-                        .SLab(KSym).Show = 1
+                        .SymbolLabels(KSym).Show = 1
                         GetPanelNC11().Enabled = True
                     End If
                     RunPlotWorker()

@@ -69,22 +69,22 @@ Partial Public NotInheritable Class QCPlotFrm
                         ' Legend groups are listed in GroupOrder, so the row is mapped through
                         ' GroupOrder to the GLab index rather than used directly.
                         Indx = Plot.Legend.GroupOrder(GetCheckedListTwo().SelectedIndex + 1)
-                        Plot.Legend.GLab(Indx).TxT.Text = GetTextBox10().Text
+                        Plot.Legend.GroupLabels(Indx).TxT.Text = GetTextBox10().Text
                     Case GetTextBoxNC1().Name
                         ' _vLabIndexes maps the list row to the VLab index, so list order need not
                         ' match VLab order.
-                        Plot.Legend.VLab(_vLabIndexes(GetCheckedListOne().SelectedIndex + 1)).TxT.Text = GetTextBoxNC1().Text
+                        Plot.Legend.ValueLabels2(_vLabIndexes(GetCheckedListOne().SelectedIndex + 1)).TxT.Text = GetTextBoxNC1().Text
                     Case GetTextBoxNC3().Name
-                        Plot.Legend.SLab(_sLabIndexes(GetCheckedListBox2().SelectedIndex + 1)).TxT.Text = GetTextBoxNC3().Text
+                        Plot.Legend.SymbolLabels(_sLabIndexes(GetCheckedListBox2().SelectedIndex + 1)).TxT.Text = GetTextBoxNC3().Text
                     Case GetTextBox12().Name
                         Indx = Plot.Legend.GroupOrder(GetCheckedListTwo().SelectedIndex + 1)
-                        Plot.Legend.GLab(Indx).Title.Text = GetTextBox12().Text
+                        Plot.Legend.GroupLabels(Indx).Title.Text = GetTextBox12().Text
                     Case GetTextBox2().Name
-                        Plot.Legend.TLab(_labelIndexMap(GetCheckedListBox1().SelectedIndex + 1)).Title.Text = GetTextBox2().Text
+                        Plot.Legend.TextLabels(_labelIndexMap(GetCheckedListBox1().SelectedIndex + 1)).Title.Text = GetTextBox2().Text
                     Case GetTextBox32().Name
-                        Plot.Legend.VLab(_vLabIndexes(GetCheckedListOne().SelectedIndex + 1)).Title.Text = GetTextBox32().Text
+                        Plot.Legend.ValueLabels2(_vLabIndexes(GetCheckedListOne().SelectedIndex + 1)).Title.Text = GetTextBox32().Text
                     Case GetTextBox4().Name
-                        Plot.Legend.SLab(_sLabIndexes(GetCheckedListBox2().SelectedIndex + 1)).Title.Text = GetTextBox4().Text
+                        Plot.Legend.SymbolLabels(_sLabIndexes(GetCheckedListBox2().SelectedIndex + 1)).Title.Text = GetTextBox4().Text
                     Case Else
                         ' Any other box stores no text here; it only rebuilds the groups list.
                         Indx = Plot.Legend.GroupOrder(GetCheckedListTwo().SelectedIndex + 1)

@@ -65,44 +65,44 @@ Partial Public NotInheritable Class QCPlotFrm
             Case GetSpinBoxNC8().Name
                 ' Index 0 is edited by its own box, while the box below edits the entry the list
                 ' selection maps to.
-                Plot.Legend.SLab(0).SymbolSize = GetSpinBoxNC8().Value
+                Plot.Legend.SymbolLabels(0).SymbolSize = GetSpinBoxNC8().Value
             Case GetSpinBoxNC7().Name
                 ' _sLabIndexes is read at list position + 1 to find the SLab entry, so it must be
                 ' refilled whenever the list contents change.
-                Plot.Legend.SLab(_sLabIndexes(GetCheckedListBox2().SelectedIndex + 1)).SymbolSize = GetSpinBoxNC7().Value
+                Plot.Legend.SymbolLabels(_sLabIndexes(GetCheckedListBox2().SelectedIndex + 1)).SymbolSize = GetSpinBoxNC7().Value
             Case GetSpinBox32().Name
-                Plot.Legend.GLab(0).SymbolSize = GetSpinBox32().Value
+                Plot.Legend.GroupLabels(0).SymbolSize = GetSpinBox32().Value
             Case GetSpinBox23().Name
                 ' GroupOrder turns the displayed position into the GLab index, so reordering
                 ' groups needs no change here.
                 i = Plot.Legend.GroupOrder(GetCheckedListTwo().SelectedIndex + 1)
-                Plot.Legend.GLab(i).SymbolSize = GetSpinBox23().Value
+                Plot.Legend.GroupLabels(i).SymbolSize = GetSpinBox23().Value
             Case GetSpinBoxNC10().Name
                 i = Plot.Legend.GroupOrder(GetCheckedListTwo().SelectedIndex + 1)
-                Plot.Legend.GLab(i).VerticalSpace = GetSpinBoxNC10().Value
+                Plot.Legend.GroupLabels(i).VerticalSpace = GetSpinBoxNC10().Value
             Case GetSpinBoxNC11().Name
                 ' _labelIndexMap does the same mapping from list position to TLab entry.
-                Plot.Legend.TLab(_labelIndexMap(GetCheckedListBox1().SelectedIndex + 1)).VerticalSpace = GetSpinBoxNC11().Value
+                Plot.Legend.TextLabels(_labelIndexMap(GetCheckedListBox1().SelectedIndex + 1)).VerticalSpace = GetSpinBoxNC11().Value
             Case GetSpinBoxNC12().Name
-                Plot.Legend.VLab(_vLabIndexes(GetCheckedListOne().SelectedIndex + 1)).VerticalSpace = GetSpinBoxNC12().Value
+                Plot.Legend.ValueLabels2(_vLabIndexes(GetCheckedListOne().SelectedIndex + 1)).VerticalSpace = GetSpinBoxNC12().Value
             Case GetSpinBoxNC132().Name
-                Plot.Legend.SLab(_sLabIndexes(GetCheckedListBox2().SelectedIndex + 1)).VerticalSpace = GetSpinBoxNC132().Value
+                Plot.Legend.SymbolLabels(_sLabIndexes(GetCheckedListBox2().SelectedIndex + 1)).VerticalSpace = GetSpinBoxNC132().Value
             Case GetSpinBoxNcB4().Name
-                Plot.Legend.TLab(0).Width = GetSpinBoxNcB4().Value
+                Plot.Legend.TextLabels(0).Width = GetSpinBoxNcB4().Value
             Case GetSpinBoxNcB1().Name
-                Plot.Legend.TLab(_labelIndexMap(GetCheckedListBox1().SelectedIndex + 1)).Width = GetSpinBoxNcB1().Value
+                Plot.Legend.TextLabels(_labelIndexMap(GetCheckedListBox1().SelectedIndex + 1)).Width = GetSpinBoxNcB1().Value
             Case GetSpinBoxNcB3().Name
-                Plot.Legend.TLab(0).Length = GetSpinBoxNcB3().Value
+                Plot.Legend.TextLabels(0).Length = GetSpinBoxNcB3().Value
             Case GetSpinBoxNcB2().Name
-                Plot.Legend.TLab(_labelIndexMap(GetCheckedListBox1().SelectedIndex + 1)).Length = GetSpinBoxNcB2().Value
+                Plot.Legend.TextLabels(_labelIndexMap(GetCheckedListBox1().SelectedIndex + 1)).Length = GetSpinBoxNcB2().Value
             Case GetSpinBoxNC5().Name
-                Plot.Legend.VLab(0).Width = GetSpinBoxNC5().Value
+                Plot.Legend.ValueLabels2(0).Width = GetSpinBoxNC5().Value
             Case GetSpinBoxNC3().Name
-                Plot.Legend.VLab(_vLabIndexes(GetCheckedListOne().SelectedIndex + 1)).Width = GetSpinBoxNC3().Value
+                Plot.Legend.ValueLabels2(_vLabIndexes(GetCheckedListOne().SelectedIndex + 1)).Width = GetSpinBoxNC3().Value
             Case GetSpinBoxNC72().Name
-                Plot.Legend.VLab(0).Length = GetSpinBoxNC72().Value
+                Plot.Legend.ValueLabels2(0).Length = GetSpinBoxNC72().Value
             Case GetSpinBoxNC16().Name
-                Plot.Legend.VLab(_vLabIndexes(GetCheckedListOne().SelectedIndex + 1)).Length = GetSpinBoxNC16().Value
+                Plot.Legend.ValueLabels2(_vLabIndexes(GetCheckedListOne().SelectedIndex + 1)).Length = GetSpinBoxNC16().Value
             Case GetSpinBox5().Name
                 ' Margin slots are set here in the order 2, 3, 0, 1, so each box stays tied to its
                 ' own slot index.

@@ -23,7 +23,7 @@ Partial Public NotInheritable Class QCPlotFrm
         TF = GetCheckedListTwo().GetItemChecked(GetCheckedListTwo().SelectedIndex)
 
         'if the legend group is checked then turn the legend group on otherwise turn it off
-        With Plot.Legend.GLab(x)
+        With Plot.Legend.GroupLabels(x)
             ' Show is stored as 0 or 1, and the settings panel is enabled only for a shown group.
             If TF = False Then
                 .Show = 0
@@ -184,7 +184,7 @@ Partial Public NotInheritable Class QCPlotFrm
             Dim TitleBox As ComboBox = GetComboBoxNc4()
             ChartHelpers.FillComboFromDelimited(TitleBox, J(X))
             SetComboBoxNc4(TitleBox)
-            With Plot.Legend.TLab(X)
+            With Plot.Legend.TextLabels(X)
                 If B = False Then
                     .Show = 0
                     GetPanelNc10().Enabled = False
@@ -255,7 +255,7 @@ Partial Public NotInheritable Class QCPlotFrm
         If (J > Plot.Legend.NumVLab) Then Exit Sub
         If (J <= 0) Then Exit Sub
 
-        With Plot.Legend.VLab(J)
+        With Plot.Legend.ValueLabels2(J)
             If .Show = 0 Then
                 GetPanelNC3().Enabled = False
             Else
@@ -324,7 +324,7 @@ Partial Public NotInheritable Class QCPlotFrm
 
         'if the vertical space is checked then turn the vertical space on otherwise turn it off
 
-        With Plot.Legend.SLab(J)
+        With Plot.Legend.SymbolLabels(J)
             If TF = False Then
                 .Show = 0
                 GetPanelNC11().Enabled = False

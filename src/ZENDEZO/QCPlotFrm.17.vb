@@ -216,22 +216,22 @@ Partial Public NotInheritable Class QCPlotFrm
 		' The group list is filled after its handlers are attached, so selection changes made
 		' while filling reach LegendGroupCheckChanged.
 		FillGroupsList(0)
-		SetCheckBoxState(CheckBoxAlt1, TextBox10, Plot.Legend.GLab(1).CustomLabel)
-		SetCheckBoxState(CheckBoxAlt2, Button15, Plot.Legend.GLab(1).CustomFont)
-		SetCheckBoxState(CheckBoxAlt3, Button7, Plot.Legend.GLab(1).CustomLayout)
-		SetCheckBoxState(CheckBox15, Panel14, Plot.Legend.GLab(1).CustomSize)
-		BindSpinBox(SpinBox32, Plot.Legend.GLab(0).SymbolSize)
-		BindSpinBox(SpinBox23, Plot.Legend.GLab(1).SymbolSize)
-		SetCheckBoxState(CheckBoxNC4, Plot.Legend.GLab(1).NewColumn)
-		SetCheckBoxState(CheckBoxNC8, SpinBoxNC10, Plot.Legend.GLab(1).ShowVertSpace)
-		SetCheckBoxState(CheckBox12, Panel1, Plot.Legend.GLab(1).CustomTitle)
+		SetCheckBoxState(CheckBoxAlt1, TextBox10, Plot.Legend.GroupLabels(1).CustomLabel)
+		SetCheckBoxState(CheckBoxAlt2, Button15, Plot.Legend.GroupLabels(1).CustomFont)
+		SetCheckBoxState(CheckBoxAlt3, Button7, Plot.Legend.GroupLabels(1).CustomLayout)
+		SetCheckBoxState(CheckBox15, Panel14, Plot.Legend.GroupLabels(1).CustomSize)
+		BindSpinBox(SpinBox32, Plot.Legend.GroupLabels(0).SymbolSize)
+		BindSpinBox(SpinBox23, Plot.Legend.GroupLabels(1).SymbolSize)
+		SetCheckBoxState(CheckBoxNC4, Plot.Legend.GroupLabels(1).NewColumn)
+		SetCheckBoxState(CheckBoxNC8, SpinBoxNC10, Plot.Legend.GroupLabels(1).ShowVertSpace)
+		SetCheckBoxState(CheckBox12, Panel1, Plot.Legend.GroupLabels(1).CustomTitle)
 		' The first argument to SetTextBoxValue is 1 for legend item text and 0 for extra lines,
 		' symbols and comments.
-		SetTextBoxValue(1, TextBox10, Plot.Legend.GLab(1).TxT.Text)
+		SetTextBoxValue(1, TextBox10, Plot.Legend.GroupLabels(1).TxT.Text)
 		BindButton(Button15)
 		BindButton(Button7)
-		BindSpinBox(SpinBoxNC10, Plot.Legend.GLab(1).VerticalSpace)
-		SetTextBoxValue(1, TextBox12, Plot.Legend.GLab(1).Title.Text)
+		BindSpinBox(SpinBoxNC10, Plot.Legend.GroupLabels(1).VerticalSpace)
+		SetTextBoxValue(1, TextBox12, Plot.Legend.GroupLabels(1).Title.Text)
 		BindButton(Button22)
 		BindButton(Button13)
 		BindButton(ButtonAlt3)
@@ -248,9 +248,9 @@ Partial Public NotInheritable Class QCPlotFrm
 		Else
 			PanelAlt7.Enabled = True
 		End If
-		BindSpinBox(SpinBoxAlt4, Plot.Legend.TLab(0).Width)
-		BindSpinBox(SpinBoxAlt3, Plot.Legend.TLab(0).Length)
-		BindComboBoxText(ComboBoxAlt4, "", Plot.Legend.TLab(1).TxT.Text)
+		BindSpinBox(SpinBoxAlt4, Plot.Legend.TextLabels(0).Width)
+		BindSpinBox(SpinBoxAlt3, Plot.Legend.TextLabels(0).Length)
+		BindComboBoxText(ComboBoxAlt4, "", Plot.Legend.TextLabels(1).TxT.Text)
 		' The handler is attached before the list is refilled and its first item is selected. That
 		' selection then raises SelectedIndexChanged and runs LoadLegendItemSettings for item 0.
 		If Not _initialized Then
@@ -263,19 +263,19 @@ Partial Public NotInheritable Class QCPlotFrm
 		If CheckedListBox1.Items.Count > 0 Then
 			CheckedListBox1.SelectedIndex = 0
 		End If
-		SetCheckBoxState(CheckBoxAlt5, ButtonAlt5, Plot.Legend.TLab(1).CustomFont)
-		SetCheckBoxState(CheckBoxAlt4, ButtonAlt4, Plot.Legend.TLab(1).CustomLayout)
-		SetCheckBoxState(CheckBoxAlt7, SpinBoxAlt1, Plot.Legend.TLab(1).CustomWidth)
-		SetCheckBoxState(CheckBoxAlt6, SpinBoxAlt2, Plot.Legend.TLab(1).CustomLength)
-		SetCheckBoxState(CheckBoxNC7, Plot.Legend.TLab(1).NewColumn)
-		SetCheckBoxState(CheckBoxNC9, SpinBoxNC11, Plot.Legend.TLab(1).ShowVertSpace)
-		SetCheckBoxState(CheckBox26, Panel25, Plot.Legend.TLab(1).CustomTitle)
+		SetCheckBoxState(CheckBoxAlt5, ButtonAlt5, Plot.Legend.TextLabels(1).CustomFont)
+		SetCheckBoxState(CheckBoxAlt4, ButtonAlt4, Plot.Legend.TextLabels(1).CustomLayout)
+		SetCheckBoxState(CheckBoxAlt7, SpinBoxAlt1, Plot.Legend.TextLabels(1).CustomWidth)
+		SetCheckBoxState(CheckBoxAlt6, SpinBoxAlt2, Plot.Legend.TextLabels(1).CustomLength)
+		SetCheckBoxState(CheckBoxNC7, Plot.Legend.TextLabels(1).NewColumn)
+		SetCheckBoxState(CheckBoxNC9, SpinBoxNC11, Plot.Legend.TextLabels(1).ShowVertSpace)
+		SetCheckBoxState(CheckBox26, Panel25, Plot.Legend.TextLabels(1).CustomTitle)
 		BindButton(ButtonAlt5)
 		BindButton(ButtonAlt4)
-		BindSpinBox(SpinBoxAlt1, Plot.Legend.TLab(1).Width)
-		BindSpinBox(SpinBoxAlt2, Plot.Legend.TLab(1).Length)
-		BindSpinBox(SpinBoxNC11, Plot.Legend.TLab(1).VerticalSpace)
-		SetTextBoxValue(1, TextBox2, Plot.Legend.TLab(1).Title.Text)
+		BindSpinBox(SpinBoxAlt1, Plot.Legend.TextLabels(1).Width)
+		BindSpinBox(SpinBoxAlt2, Plot.Legend.TextLabels(1).Length)
+		BindSpinBox(SpinBoxNC11, Plot.Legend.TextLabels(1).VerticalSpace)
+		SetTextBoxValue(1, TextBox2, Plot.Legend.TextLabels(1).Title.Text)
 		BindButton(Button46)
 		BindButton(Button34)
 		BindButton(ButtonAlt7)
@@ -293,8 +293,8 @@ Partial Public NotInheritable Class QCPlotFrm
 		End If
 		' Index 0 of VLab holds the values for SpinBoxNC5 and SpinBoxNC72, and index 1 feeds the
 		' per-item controls below.
-		BindSpinBox(SpinBoxNC5, Plot.Legend.VLab(0).Width)
-		BindSpinBox(SpinBoxNC72, Plot.Legend.VLab(0).Length)
+		BindSpinBox(SpinBoxNC5, Plot.Legend.ValueLabels2(0).Width)
+		BindSpinBox(SpinBoxNC72, Plot.Legend.ValueLabels2(0).Length)
 		If Not _initialized Then
 			AddHandler CheckedListOne.SelectedIndexChanged, AddressOf VLabelCheckChanged
 			AddHandler CheckedListOne.ItemCheck, AddressOf OnItemCheckChanged
@@ -302,20 +302,20 @@ Partial Public NotInheritable Class QCPlotFrm
 		FillLegendList(0)
 		' PanelNC3 starts disabled on every load, whatever FillLegendList selected.
 		PanelNC3.Enabled = False
-		SetTextBoxValue(1, TextBoxNC1, Plot.Legend.VLab(1).TxT.Text)
-		SetCheckBoxState(CheckBoxNC72, ButtonNC6, Plot.Legend.VLab(1).CustomFont)
-		SetCheckBoxState(CheckBoxNC5, ButtonNC4, Plot.Legend.VLab(1).CustomLayout)
-		SetCheckBoxState(CheckBoxNC3, SpinBoxNC3, Plot.Legend.VLab(1).CustomWidth)
-		SetCheckBoxState(CheckBoxNC12, SpinBoxNC16, Plot.Legend.VLab(1).CustomLength)
-		SetCheckBoxState(CheckBoxNC1, Plot.Legend.VLab(1).NewColumn)
-		SetCheckBoxState(CheckBoxNC10, SpinBoxNC12, Plot.Legend.VLab(1).ShowVertSpace)
-		SetCheckBoxState(CheckBox32, Panel32, Plot.Legend.VLab(1).CustomTitle)
+		SetTextBoxValue(1, TextBoxNC1, Plot.Legend.ValueLabels2(1).TxT.Text)
+		SetCheckBoxState(CheckBoxNC72, ButtonNC6, Plot.Legend.ValueLabels2(1).CustomFont)
+		SetCheckBoxState(CheckBoxNC5, ButtonNC4, Plot.Legend.ValueLabels2(1).CustomLayout)
+		SetCheckBoxState(CheckBoxNC3, SpinBoxNC3, Plot.Legend.ValueLabels2(1).CustomWidth)
+		SetCheckBoxState(CheckBoxNC12, SpinBoxNC16, Plot.Legend.ValueLabels2(1).CustomLength)
+		SetCheckBoxState(CheckBoxNC1, Plot.Legend.ValueLabels2(1).NewColumn)
+		SetCheckBoxState(CheckBoxNC10, SpinBoxNC12, Plot.Legend.ValueLabels2(1).ShowVertSpace)
+		SetCheckBoxState(CheckBox32, Panel32, Plot.Legend.ValueLabels2(1).CustomTitle)
 		BindButton(ButtonNC6)
 		BindButton(ButtonNC4)
-		BindSpinBox(SpinBoxNC3, Plot.Legend.VLab(1).Width)
-		BindSpinBox(SpinBoxNC16, Plot.Legend.VLab(1).Length)
-		BindSpinBox(SpinBoxNC12, Plot.Legend.VLab(1).VerticalSpace)
-		SetTextBoxValue(1, TextBox32, Plot.Legend.VLab(1).Title.Text)
+		BindSpinBox(SpinBoxNC3, Plot.Legend.ValueLabels2(1).Width)
+		BindSpinBox(SpinBoxNC16, Plot.Legend.ValueLabels2(1).Length)
+		BindSpinBox(SpinBoxNC12, Plot.Legend.ValueLabels2(1).VerticalSpace)
+		SetTextBoxValue(1, TextBox32, Plot.Legend.ValueLabels2(1).Title.Text)
 		BindButton(Button62)
 		BindButton(Button5)
 		BindButton(ButtonNC22)
@@ -328,7 +328,7 @@ Partial Public NotInheritable Class QCPlotFrm
 		Dim symbolSizeList As String = StringTable.ReadString(139036)
 		' Symbol labels read the same actual-size list entry as group labels.
 		BindComboBoxIndex(ComboBoxNC4, symbolSizeList, Plot.Legend.SLabUseActualSymSize)
-		BindSpinBox(SpinBoxNC8, Plot.Legend.SLab(0).SymbolSize)
+		BindSpinBox(SpinBoxNC8, Plot.Legend.SymbolLabels(0).SymbolSize)
 		BindComboBoxIndex(ComboBoxNC3, squaresList, Plot.Legend.SLabDisplayAsSquares)
 		If Not _initialized Then
 			AddHandler CheckedListBox2.SelectedIndexChanged, AddressOf SLabelCheckChanged
@@ -340,18 +340,18 @@ Partial Public NotInheritable Class QCPlotFrm
 		ApplyLegendSelection()
 		' PanelNC11 starts disabled on every load, after ApplyLegendSelection has run.
 		PanelNC11.Enabled = False
-		SetTextBoxValue(1, TextBoxNC3, Plot.Legend.SLab(1).TxT.Text)
-		SetCheckBoxState(CheckBoxNC112, ButtonNC10, Plot.Legend.SLab(1).CustomFont)
-		SetCheckBoxState(CheckBoxNC92, ButtonNC8, Plot.Legend.SLab(1).CustomLayout)
-		SetCheckBoxState(CheckBoxNC32, PanelNC32, Plot.Legend.SLab(1).CustomSize)
-		SetCheckBoxState(CheckBoxNC2, Plot.Legend.SLab(1).NewColumn)
-		SetCheckBoxState(CheckBoxNC11, SpinBoxNC132, Plot.Legend.SLab(1).ShowVertSpace)
-		SetCheckBoxState(CheckBox43, Panel45, Plot.Legend.SLab(1).CustomTitle)
+		SetTextBoxValue(1, TextBoxNC3, Plot.Legend.SymbolLabels(1).TxT.Text)
+		SetCheckBoxState(CheckBoxNC112, ButtonNC10, Plot.Legend.SymbolLabels(1).CustomFont)
+		SetCheckBoxState(CheckBoxNC92, ButtonNC8, Plot.Legend.SymbolLabels(1).CustomLayout)
+		SetCheckBoxState(CheckBoxNC32, PanelNC32, Plot.Legend.SymbolLabels(1).CustomSize)
+		SetCheckBoxState(CheckBoxNC2, Plot.Legend.SymbolLabels(1).NewColumn)
+		SetCheckBoxState(CheckBoxNC11, SpinBoxNC132, Plot.Legend.SymbolLabels(1).ShowVertSpace)
+		SetCheckBoxState(CheckBox43, Panel45, Plot.Legend.SymbolLabels(1).CustomTitle)
 		BindButton(ButtonNC10)
 		BindButton(ButtonNC8)
-		BindSpinBox(SpinBoxNC7, Plot.Legend.SLab(1).SymbolSize)
-		BindSpinBox(SpinBoxNC132, Plot.Legend.SLab(1).VerticalSpace)
-		SetTextBoxValue(1, TextBox4, Plot.Legend.SLab(1).Title.Text)
+		BindSpinBox(SpinBoxNC7, Plot.Legend.SymbolLabels(1).SymbolSize)
+		BindSpinBox(SpinBoxNC132, Plot.Legend.SymbolLabels(1).VerticalSpace)
+		SetTextBoxValue(1, TextBox4, Plot.Legend.SymbolLabels(1).Title.Text)
 		BindButton(Button82)
 		BindButton(Button73)
 

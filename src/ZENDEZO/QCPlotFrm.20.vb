@@ -135,7 +135,7 @@ Partial Public NotInheritable Class QCPlotFrm
             If Plot.Line(i).Active = 1 Then
                 RLCt = RLCt + 1
                 _vLabIndexes(RLCt) = i
-                If Plot.Legend.VLab(i).Show = 0 Then
+                If Plot.Legend.ValueLabels2(i).Show = 0 Then
                     Jb = False
                 Else
                     Jb = True
@@ -149,12 +149,12 @@ Partial Public NotInheritable Class QCPlotFrm
         For j = Plot.NumLines + 1 To Plot.Legend.NumVLab Step 1
             RLCt = RLCt + 1
             _vLabIndexes(RLCt) = j
-            If Plot.Legend.VLab(j).Show = 0 Then
+            If Plot.Legend.ValueLabels2(j).Show = 0 Then
                 Jb = False
             Else
                 Jb = True
             End If
-            GetCheckedListOne().Items.Add(Plot.Legend.VLab(j).RefLineLabel, Jb)
+            GetCheckedListOne().Items.Add(Plot.Legend.ValueLabels2(j).RefLineLabel, Jb)
         Next
 
         ' The selection always goes to the first entry; with no entries it is left unset.
@@ -208,7 +208,7 @@ Partial Public NotInheritable Class QCPlotFrm
                     GroupName = Reporting.ResourceStrings.GetString(101561)
             End Select
             Chk = True
-            If Plot.Legend.GLab(Plot.Legend.GroupOrder(j)).Show = 0 Then
+            If Plot.Legend.GroupLabels(Plot.Legend.GroupOrder(j)).Show = 0 Then
                 Chk = False
             End If
             GetCheckedListTwo().Items.Add(GroupName, Chk)
@@ -272,7 +272,7 @@ Partial Public NotInheritable Class QCPlotFrm
             If Plot.ExtraSymbols.Ref(i).Active <> 0 Then
                 RefCt = RefCt + 1
                 _sLabIndexes(RefCt) = i
-                If Plot.Legend.SLab(i).Show = 0 Then
+                If Plot.Legend.SymbolLabels(i).Show = 0 Then
                     Chk = False
                 Else
                     Chk = True

@@ -265,7 +265,7 @@ Partial Public NotInheritable Class QCPlotFrm
             ' every index from 1 to MaxDataIndex.
             If Not (Plot.PlotLines(Ind).PlotLine.Active = 0) And Plot.ActiveLines.Contains(CInt(Ind)) Then
                 QSLine += 1 : _labelIndexMap(QSLine) = Ind
-                Select Case Plot.Legend.TLab(_labelIndexMap(QSLine)).Show
+                Select Case Plot.Legend.TextLabels(_labelIndexMap(QSLine)).Show
                     Case 0
                         SIn = False
                     Case Else
@@ -312,7 +312,7 @@ Partial Public NotInheritable Class QCPlotFrm
         Plot.Legend.NumSLab = Plot.ExtraSymbols.NumRefs
         ' Preserve keeps the existing SLab entries when NumRefs changes, and NumSLab matches the
         ' new upper bound.
-        ReDim Preserve Plot.Legend.SLab(Plot.ExtraSymbols.NumRefs)
+        ReDim Preserve Plot.Legend.SymbolLabels(Plot.ExtraSymbols.NumRefs)
         FillRefsList(UGi)
     End Sub
 
@@ -344,7 +344,7 @@ Partial Public NotInheritable Class QCPlotFrm
         Dim NV As Integer = Plot.Legend.NumVLab
         Dim TemV(NV) As LegendGroupType
         For i = 0 To Plot.Legend.NumVLab
-            TemV(i) = DirectCast(Plot.Legend.VLab(i).Clone(), LegendGroupType)
+            TemV(i) = DirectCast(Plot.Legend.ValueLabels2(i).Clone(), LegendGroupType)
         Next
         Dim NE As Integer
         ' For example, 3 lines and 2 extra lines give NumVLab 5: entries 0 to 3 keep the line
@@ -352,10 +352,10 @@ Partial Public NotInheritable Class QCPlotFrm
         Plot.Legend.NumVLab = Plot.NumLines + Plot.NumExtraLines
         ' ReDim without Preserve discards the old labels, which is why TemV holds a clone of every
         ' old entry first.
-        ReDim Plot.Legend.VLab(Plot.Legend.NumVLab)
+        ReDim Plot.Legend.ValueLabels2(Plot.Legend.NumVLab)
         ' The old list must have at least Plot.NumLines + 1 entries, or TemV(i) is out of range.
         For i = 0 To Plot.NumLines
-            Plot.Legend.VLab(i) = DirectCast(TemV(i).Clone(), LegendGroupType)
+            Plot.Legend.ValueLabels2(i) = DirectCast(TemV(i).Clone(), LegendGroupType)
         Next
         NE = Plot.NumLines
         For i = 1 To Plot.NumExtraLines
@@ -369,9 +369,9 @@ Partial Public NotInheritable Class QCPlotFrm
             Next
             NE += 1
             If is1 > 0 Then
-                Plot.Legend.VLab(NE) = DirectCast(TemV(is1).Clone(), LegendGroupType)
+                Plot.Legend.ValueLabels2(NE) = DirectCast(TemV(is1).Clone(), LegendGroupType)
             Else
-                With Plot.Legend.VLab(NE)
+                With Plot.Legend.ValueLabels2(NE)
                     .TxT.SetTextItem(1, tl) : .TxT.SetActive(1)
                     .Title.SetTextItem(1, StringTable.ReadString(50523)) : .Title.SetActive(1)
                     .CustomFont = 0 : .CustomLabel = 0 : .CustomLayout = 0

@@ -219,96 +219,96 @@ Partial Public NotInheritable Class QCPlotFrm
 					' row selected, SelectedIndex is -1 and element 0 is read.
 					gLabColumnIndex = Plot.Legend.GroupOrder(CheckedListTwo.SelectedIndex + 1)
 					' NewColumn is stored on the mapped entry, not on the list row.
-					PlotRenderer3.SetFlagFromCheckBox(CheckBoxNC4, Plot.Legend.GLab(gLabColumnIndex).NewColumn)
+					PlotRenderer3.SetFlagFromCheckBox(CheckBoxNC4, Plot.Legend.GroupLabels(gLabColumnIndex).NewColumn)
 				Case CheckBoxNC7.Name
 					' The T entries always pair CheckedListBox1 with _labelIndexMap. The G entries
 					' pair CheckedListTwo with GroupOrder, the V entries CheckedListOne with
 					' _vLabIndexes, and the S entries CheckedListBox2 with _sLabIndexes. Mixing a
 					' list with another table would edit the wrong legend entry.
 					tLabColumnIndex = _labelIndexMap(CheckedListBox1.SelectedIndex + 1)
-					PlotRenderer3.SetFlagFromCheckBox(CheckBoxNC7, Plot.Legend.TLab(tLabColumnIndex).NewColumn)
+					PlotRenderer3.SetFlagFromCheckBox(CheckBoxNC7, Plot.Legend.TextLabels(tLabColumnIndex).NewColumn)
 				Case CheckBoxNC1.Name
 					vLabColumnIndex = _vLabIndexes(CheckedListOne.SelectedIndex + 1)
-					PlotRenderer3.SetFlagFromCheckBox(CheckBoxNC1, Plot.Legend.VLab(vLabColumnIndex).NewColumn)
+					PlotRenderer3.SetFlagFromCheckBox(CheckBoxNC1, Plot.Legend.ValueLabels2(vLabColumnIndex).NewColumn)
 				Case CheckBoxNC2.Name
 					sLabColumnIndex = _sLabIndexes(CheckedListBox2.SelectedIndex + 1)
-					PlotRenderer3.SetFlagFromCheckBox(CheckBoxNC2, Plot.Legend.SLab(sLabColumnIndex).NewColumn)
+					PlotRenderer3.SetFlagFromCheckBox(CheckBoxNC2, Plot.Legend.SymbolLabels(sLabColumnIndex).NewColumn)
 				Case CheckBoxNC8.Name
 					gLabSpaceIndex = Plot.Legend.GroupOrder(CheckedListTwo.SelectedIndex + 1)
 					' The vertical space boxes enable their spin box and set ShowVertSpace on the
 					' mapped entry.
-					PlotRenderer3.ToggleControlAndFlag(CheckBoxNC8, SpinBoxNC10, Plot.Legend.GLab(gLabSpaceIndex).ShowVertSpace)
+					PlotRenderer3.ToggleControlAndFlag(CheckBoxNC8, SpinBoxNC10, Plot.Legend.GroupLabels(gLabSpaceIndex).ShowVertSpace)
 				Case CheckBoxNC9.Name
 					tLabSpaceIndex = _labelIndexMap(CheckedListBox1.SelectedIndex + 1)
-					PlotRenderer3.ToggleControlAndFlag(CheckBoxNC9, SpinBoxNC11, Plot.Legend.TLab(tLabSpaceIndex).ShowVertSpace)
+					PlotRenderer3.ToggleControlAndFlag(CheckBoxNC9, SpinBoxNC11, Plot.Legend.TextLabels(tLabSpaceIndex).ShowVertSpace)
 				Case CheckBoxNC10.Name
 					vLabSpaceIndex = _vLabIndexes(CheckedListOne.SelectedIndex + 1)
-					PlotRenderer3.ToggleControlAndFlag(CheckBoxNC10, SpinBoxNC12, Plot.Legend.VLab(vLabSpaceIndex).ShowVertSpace)
+					PlotRenderer3.ToggleControlAndFlag(CheckBoxNC10, SpinBoxNC12, Plot.Legend.ValueLabels2(vLabSpaceIndex).ShowVertSpace)
 				Case CheckBoxNC11.Name
 					sLabSpaceIndex = _sLabIndexes(CheckedListBox2.SelectedIndex + 1)
-					PlotRenderer3.ToggleControlAndFlag(CheckBoxNC11, SpinBoxNC132, Plot.Legend.SLab(sLabSpaceIndex).ShowVertSpace)
+					PlotRenderer3.ToggleControlAndFlag(CheckBoxNC11, SpinBoxNC132, Plot.Legend.SymbolLabels(sLabSpaceIndex).ShowVertSpace)
 				Case CheckBox12.Name
 					gLabTitleIndex = Plot.Legend.GroupOrder(CheckedListTwo.SelectedIndex + 1)
 					' The custom title boxes enable the title panel for the mapped entry only.
-					PlotRenderer3.ToggleControlAndFlag(CheckBox12, Panel1, Plot.Legend.GLab(gLabTitleIndex).CustomTitle)
+					PlotRenderer3.ToggleControlAndFlag(CheckBox12, Panel1, Plot.Legend.GroupLabels(gLabTitleIndex).CustomTitle)
 				Case CheckBox26.Name
 					tLabTitleIndex = _labelIndexMap(CheckedListBox1.SelectedIndex + 1)
-					PlotRenderer3.ToggleControlAndFlag(CheckBox26, Panel25, Plot.Legend.TLab(tLabTitleIndex).CustomTitle)
+					PlotRenderer3.ToggleControlAndFlag(CheckBox26, Panel25, Plot.Legend.TextLabels(tLabTitleIndex).CustomTitle)
 				Case CheckBox32.Name
 					vLabTitleIndex = _vLabIndexes(CheckedListOne.SelectedIndex + 1)
-					PlotRenderer3.ToggleControlAndFlag(CheckBox32, Panel32, Plot.Legend.VLab(vLabTitleIndex).CustomTitle)
+					PlotRenderer3.ToggleControlAndFlag(CheckBox32, Panel32, Plot.Legend.ValueLabels2(vLabTitleIndex).CustomTitle)
 				Case CheckBox43.Name
 					sLabTitleIndex = _sLabIndexes(CheckedListBox2.SelectedIndex + 1)
-					PlotRenderer3.ToggleControlAndFlag(CheckBox43, Panel45, Plot.Legend.SLab(sLabTitleIndex).CustomTitle)
+					PlotRenderer3.ToggleControlAndFlag(CheckBox43, Panel45, Plot.Legend.SymbolLabels(sLabTitleIndex).CustomTitle)
 				Case GLabFontCheckBox.Name
 					gLabFontIndex = Plot.Legend.GroupOrder(CheckedListTwo.SelectedIndex + 1)
 					' Font, label, layout and size are per-entry flags, each keyed by the same
 					' GroupOrder lookup.
-					PlotRenderer3.ToggleControlAndFlag(GLabFontCheckBox, Button15, Plot.Legend.GLab(gLabFontIndex).CustomFont)
+					PlotRenderer3.ToggleControlAndFlag(GLabFontCheckBox, Button15, Plot.Legend.GroupLabels(gLabFontIndex).CustomFont)
 				Case GLabLabelCheckBox.Name
 					gLabLabelIndex = Plot.Legend.GroupOrder(CheckedListTwo.SelectedIndex + 1)
-					PlotRenderer3.ToggleControlAndFlag(GLabLabelCheckBox, TextBox10, Plot.Legend.GLab(gLabLabelIndex).CustomLabel)
+					PlotRenderer3.ToggleControlAndFlag(GLabLabelCheckBox, TextBox10, Plot.Legend.GroupLabels(gLabLabelIndex).CustomLabel)
 				Case GLabLayoutCheckBox.Name
 					gLabLayoutIndex = Plot.Legend.GroupOrder(CheckedListTwo.SelectedIndex + 1)
-					PlotRenderer3.ToggleControlAndFlag(GLabLayoutCheckBox, Button7, Plot.Legend.GLab(gLabLayoutIndex).CustomLayout)
+					PlotRenderer3.ToggleControlAndFlag(GLabLayoutCheckBox, Button7, Plot.Legend.GroupLabels(gLabLayoutIndex).CustomLayout)
 				Case CheckBox15.Name
 					gLabSizeIndex = Plot.Legend.GroupOrder(CheckedListTwo.SelectedIndex + 1)
-					PlotRenderer3.ToggleControlAndFlag(CheckBox15, Panel14, Plot.Legend.GLab(gLabSizeIndex).CustomSize)
+					PlotRenderer3.ToggleControlAndFlag(CheckBox15, Panel14, Plot.Legend.GroupLabels(gLabSizeIndex).CustomSize)
 				Case TLabFontCheckBox.Name
 					tLabFontIndex = _labelIndexMap(CheckedListBox1.SelectedIndex + 1)
 					' Width and length flags exist for T and V entries; the S entries use a size
 					' flag instead.
-					PlotRenderer3.ToggleControlAndFlag(TLabFontCheckBox, ButtonNc5, Plot.Legend.TLab(tLabFontIndex).CustomFont)
+					PlotRenderer3.ToggleControlAndFlag(TLabFontCheckBox, ButtonNc5, Plot.Legend.TextLabels(tLabFontIndex).CustomFont)
 				Case TLabLayoutCheckBox.Name
 					tLabLayoutIndex = _labelIndexMap(CheckedListBox1.SelectedIndex + 1)
-					PlotRenderer3.ToggleControlAndFlag(TLabLayoutCheckBox, TLabLayoutButton, Plot.Legend.TLab(tLabLayoutIndex).CustomLayout)
+					PlotRenderer3.ToggleControlAndFlag(TLabLayoutCheckBox, TLabLayoutButton, Plot.Legend.TextLabels(tLabLayoutIndex).CustomLayout)
 				Case TLabWidthCheckBox.Name
 					tLabWidthIndex = _labelIndexMap(CheckedListBox1.SelectedIndex + 1)
-					PlotRenderer3.ToggleControlAndFlag(TLabWidthCheckBox, SpinBoxNc1, Plot.Legend.TLab(tLabWidthIndex).CustomWidth)
+					PlotRenderer3.ToggleControlAndFlag(TLabWidthCheckBox, SpinBoxNc1, Plot.Legend.TextLabels(tLabWidthIndex).CustomWidth)
 				Case TLabLengthCheckBox.Name
 					tLabLengthIndex = _labelIndexMap(CheckedListBox1.SelectedIndex + 1)
-					PlotRenderer3.ToggleControlAndFlag(TLabLengthCheckBox, SpinBoxNc2, Plot.Legend.TLab(tLabLengthIndex).CustomLength)
+					PlotRenderer3.ToggleControlAndFlag(TLabLengthCheckBox, SpinBoxNc2, Plot.Legend.TextLabels(tLabLengthIndex).CustomLength)
 				Case CheckBoxNC72.Name
 					vLabFontIndex = _vLabIndexes(CheckedListOne.SelectedIndex + 1)
-					PlotRenderer3.ToggleControlAndFlag(CheckBoxNC72, ButtonNC6, Plot.Legend.VLab(vLabFontIndex).CustomFont)
+					PlotRenderer3.ToggleControlAndFlag(CheckBoxNC72, ButtonNC6, Plot.Legend.ValueLabels2(vLabFontIndex).CustomFont)
 				Case CheckBoxNC5.Name
 					vLabLayoutIndex = _vLabIndexes(CheckedListOne.SelectedIndex + 1)
-					PlotRenderer3.ToggleControlAndFlag(CheckBoxNC5, ButtonNC4, Plot.Legend.VLab(vLabLayoutIndex).CustomLayout)
+					PlotRenderer3.ToggleControlAndFlag(CheckBoxNC5, ButtonNC4, Plot.Legend.ValueLabels2(vLabLayoutIndex).CustomLayout)
 				Case CheckBoxNC3.Name
 					vLabWidthIndex = _vLabIndexes(CheckedListOne.SelectedIndex + 1)
-					PlotRenderer3.ToggleControlAndFlag(CheckBoxNC3, SpinBoxNC3, Plot.Legend.VLab(vLabWidthIndex).CustomWidth)
+					PlotRenderer3.ToggleControlAndFlag(CheckBoxNC3, SpinBoxNC3, Plot.Legend.ValueLabels2(vLabWidthIndex).CustomWidth)
 				Case CheckBoxNC12.Name
 					vLabLengthIndex = _vLabIndexes(CheckedListOne.SelectedIndex + 1)
-					PlotRenderer3.ToggleControlAndFlag(CheckBoxNC12, SpinBoxNC16, Plot.Legend.VLab(vLabLengthIndex).CustomLength)
+					PlotRenderer3.ToggleControlAndFlag(CheckBoxNC12, SpinBoxNC16, Plot.Legend.ValueLabels2(vLabLengthIndex).CustomLength)
 				Case CheckBoxNC112.Name
 					sLabFontIndex = _sLabIndexes(CheckedListBox2.SelectedIndex + 1)
-					PlotRenderer3.ToggleControlAndFlag(CheckBoxNC112, ButtonNC10, Plot.Legend.SLab(sLabFontIndex).CustomFont)
+					PlotRenderer3.ToggleControlAndFlag(CheckBoxNC112, ButtonNC10, Plot.Legend.SymbolLabels(sLabFontIndex).CustomFont)
 				Case CheckBoxNC92.Name
 					sLabLayoutIndex = _sLabIndexes(CheckedListBox2.SelectedIndex + 1)
-					PlotRenderer3.ToggleControlAndFlag(CheckBoxNC92, ButtonNC8, Plot.Legend.SLab(sLabLayoutIndex).CustomLayout)
+					PlotRenderer3.ToggleControlAndFlag(CheckBoxNC92, ButtonNC8, Plot.Legend.SymbolLabels(sLabLayoutIndex).CustomLayout)
 				Case CheckBoxNC32.Name
 					sLabSizeIndex = _sLabIndexes(CheckedListBox2.SelectedIndex + 1)
-					PlotRenderer3.ToggleControlAndFlag(CheckBoxNC32, PanelNC32, Plot.Legend.SLab(sLabSizeIndex).CustomSize)
+					PlotRenderer3.ToggleControlAndFlag(CheckBoxNC32, PanelNC32, Plot.Legend.SymbolLabels(sLabSizeIndex).CustomSize)
 				Case CheckBox08.Name
 					' Title1 and Title2 slots 0 to 3 each have their own box and panel, listed
 					' here in slot order 2, 3, 0, 1.

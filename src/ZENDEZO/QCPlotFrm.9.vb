@@ -139,100 +139,100 @@ Partial Public NotInheritable Class QCPlotFrm
                     AxisHelper.EditTextButton(OptGL43, Plot.Axis(3).Label, StringTable.ReadString(49502), LineVariant)
                 Case Button64.Name
                     HelpContextId = 18
-                    AxisHelper.EditTextButton(Button64, Plot.Legend.GLab(0).TxT, StringTable.ReadString(49581), LineVariant)
+                    AxisHelper.EditTextButton(Button64, Plot.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), LineVariant)
                 Case ButtonNcText1.Name
                     HelpContextId = 19
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), Plot.Legend.GLab(0).TxT, LineVariant)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), Plot.Legend.GroupLabels(0).TxT, LineVariant)
                 Case Button7.Name
                     HelpContextId = 20
                     ' The checked list shows groups in display order. GroupOrder turns the list
                     ' position + 1 into the GLab slot. Slot 0 is edited through its own buttons,
                     ' and with nothing selected, GroupOrder(0) is read.
                     GroupIdx = Plot.Legend.GroupOrder(CheckedListTwo.SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & GroupIdx.ToString & StringTable.ReadString(49740), Plot.Legend.GLab(GroupIdx).TxT, LineVariant)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & GroupIdx.ToString & StringTable.ReadString(49740), Plot.Legend.GroupLabels(GroupIdx).TxT, LineVariant)
                 Case Button15.Name
                     HelpContextId = 21
                     GroupIdx = Plot.Legend.GroupOrder(CheckedListTwo.SelectedIndex + 1)
-                    AxisHelper.EditTextButton(Button15, Plot.Legend.GLab(GroupIdx).TxT, StringTable.ReadString(49713) & GroupIdx.ToString & StringTable.ReadString(49767), LineVariant)
+                    AxisHelper.EditTextButton(Button15, Plot.Legend.GroupLabels(GroupIdx).TxT, StringTable.ReadString(49713) & GroupIdx.ToString & StringTable.ReadString(49767), LineVariant)
                 Case ButtonNc3.Name
                     HelpContextId = 22
-                    AxisHelper.EditTextButton(ButtonNc3, Plot.Legend.TLab(0).TxT, StringTable.ReadString(111643), LineVariant)
+                    AxisHelper.EditTextButton(ButtonNc3, Plot.Legend.TextLabels(0).TxT, StringTable.ReadString(111643), LineVariant)
                 Case ButtonNc5.Name
                     HelpContextId = 23
                     ' _labelIndexMap turns a CheckedListBox1 position + 1 into a TLab slot, the
                     ' same way GroupOrder does for groups.
                     TextIdx = _labelIndexMap(CheckedListBox1.SelectedIndex + 1)
-                    AxisHelper.EditTextButton(ButtonNc5, Plot.Legend.TLab(TextIdx).TxT, StringTable.ReadString(111712), LineVariant)
+                    AxisHelper.EditTextButton(ButtonNc5, Plot.Legend.TextLabels(TextIdx).TxT, StringTable.ReadString(111712), LineVariant)
                 Case ButtonNcText2.Name
                     HelpContextId = 24
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(324753), Plot.Legend.TLab(0).TxT, LineVariant)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(324753), Plot.Legend.TextLabels(0).TxT, LineVariant)
                 Case ButtonNcText4.Name
                     HelpContextId = 25
                     TextIdx = _labelIndexMap(CheckedListBox1.SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(111834), Plot.Legend.TLab(TextIdx).TxT, LineVariant)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(111834), Plot.Legend.TextLabels(TextIdx).TxT, LineVariant)
                 Case ButtonNc7.Name
                     HelpContextId = 26
-                    AxisHelper.EditTextButton(ButtonNc7, Plot.Legend.VLab(0).TxT, StringTable.ReadString(49932), LineVariant)
+                    AxisHelper.EditTextButton(ButtonNc7, Plot.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), LineVariant)
                 Case ButtonNC6.Name
                     HelpContextId = 27
                     ' _vLabIndexes turns a CheckedListOne position + 1 into a VLab slot. The slot
                     ' number also goes into the editor caption.
                     ValueIdx = _vLabIndexes(CheckedListOne.SelectedIndex + 1)
-                    AxisHelper.EditTextButton(ButtonNC6, Plot.Legend.VLab(ValueIdx).TxT, StringTable.ReadString(50023) & ValueIdx.ToString & StringTable.ReadString(49767), LineVariant)
+                    AxisHelper.EditTextButton(ButtonNC6, Plot.Legend.ValueLabels2(ValueIdx).TxT, StringTable.ReadString(50023) & ValueIdx.ToString & StringTable.ReadString(49767), LineVariant)
                 Case ButtonNcText6.Name
                     HelpContextId = 28
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), Plot.Legend.VLab(0).TxT, LineVariant)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), Plot.Legend.ValueLabels2(0).TxT, LineVariant)
                 Case ButtonNC4.Name
                     HelpContextId = 29
                     ValueIdx = _vLabIndexes(CheckedListOne.SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & ValueIdx.ToString & StringTable.ReadString(49740), Plot.Legend.VLab(ValueIdx).TxT, LineVariant)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & ValueIdx.ToString & StringTable.ReadString(49740), Plot.Legend.ValueLabels2(ValueIdx).TxT, LineVariant)
                 Case ButtonNC22.Name
                     HelpContextId = 30
-                    AxisHelper.EditTextButton(ButtonNC22, Plot.Legend.SLab(0).TxT, StringTable.ReadString(50121), LineVariant)
+                    AxisHelper.EditTextButton(ButtonNC22, Plot.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), LineVariant)
                 Case ButtonNC10.Name
                     HelpContextId = 31
                     ' _sLabIndexes turns a CheckedListBox2 position + 1 into an SLab slot.
                     SymbolIdx = _sLabIndexes(CheckedListBox2.SelectedIndex + 1)
-                    AxisHelper.EditTextButton(ButtonNC10, Plot.Legend.SLab(SymbolIdx).TxT, StringTable.ReadString(50216) & SymbolIdx.ToString & StringTable.ReadString(49767), LineVariant)
+                    AxisHelper.EditTextButton(ButtonNC10, Plot.Legend.SymbolLabels(SymbolIdx).TxT, StringTable.ReadString(50216) & SymbolIdx.ToString & StringTable.ReadString(49767), LineVariant)
                 Case ButtonNcText8.Name
                     HelpContextId = 32
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), Plot.Legend.SLab(0).TxT, LineVariant)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), Plot.Legend.SymbolLabels(0).TxT, LineVariant)
                 Case ButtonNC8.Name
                     HelpContextId = 33
                     SymbolIdx = _sLabIndexes(CheckedListBox2.SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & SymbolIdx.ToString & StringTable.ReadString(49740), Plot.Legend.SLab(SymbolIdx).TxT, LineVariant)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & SymbolIdx.ToString & StringTable.ReadString(49740), Plot.Legend.SymbolLabels(SymbolIdx).TxT, LineVariant)
                 Case Button22.Name
                     HelpContextId = 35
                     GroupIdx = Plot.Legend.GroupOrder(CheckedListTwo.SelectedIndex + 1)
-                    AxisHelper.EditTextButton(Button22, Plot.Legend.GLab(GroupIdx).Title, StringTable.ReadString(50322), LineVariant)
+                    AxisHelper.EditTextButton(Button22, Plot.Legend.GroupLabels(GroupIdx).Title, StringTable.ReadString(50322), LineVariant)
                 Case Button13.Name
                     HelpContextId = 36
                     GroupIdx = Plot.Legend.GroupOrder(CheckedListTwo.SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & GroupIdx.ToString & StringTable.ReadString(50403), Plot.Legend.GLab(GroupIdx).Title, LineVariant)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & GroupIdx.ToString & StringTable.ReadString(50403), Plot.Legend.GroupLabels(GroupIdx).Title, LineVariant)
                 Case Button46.Name
                     HelpContextId = 37
                     TextIdx = _labelIndexMap(CheckedListBox1.SelectedIndex + 1)
-                    AxisHelper.EditTextButton(Button46, Plot.Legend.TLab(TextIdx).Title, StringTable.ReadString(50430), LineVariant)
+                    AxisHelper.EditTextButton(Button46, Plot.Legend.TextLabels(TextIdx).Title, StringTable.ReadString(50430), LineVariant)
                 Case Button34.Name
                     HelpContextId = 38
                     TextIdx = _labelIndexMap(CheckedListBox1.SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(218818) & TextIdx.ToString & StringTable.ReadString(50403), Plot.Legend.TLab(TextIdx).Title, LineVariant)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(218818) & TextIdx.ToString & StringTable.ReadString(50403), Plot.Legend.TextLabels(TextIdx).Title, LineVariant)
                 Case Button62.Name
                     HelpContextId = 39
                     ValueIdx = _vLabIndexes(CheckedListOne.SelectedIndex + 1)
-                    AxisHelper.EditTextButton(Button62, Plot.Legend.VLab(ValueIdx).Title, StringTable.ReadString(50526), LineVariant)
+                    AxisHelper.EditTextButton(Button62, Plot.Legend.ValueLabels2(ValueIdx).Title, StringTable.ReadString(50526), LineVariant)
                 Case Button5.Name
                     HelpContextId = 40
                     ValueIdx = _vLabIndexes(CheckedListOne.SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) & ValueIdx.ToString & StringTable.ReadString(50403), Plot.Legend.VLab(ValueIdx).Title, LineVariant)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) & ValueIdx.ToString & StringTable.ReadString(50403), Plot.Legend.ValueLabels2(ValueIdx).Title, LineVariant)
                 Case Button82.Name
                     HelpContextId = 41
                     SymbolIdx = _sLabIndexes(CheckedListBox2.SelectedIndex + 1)
-                    AxisHelper.EditTextButton(Button82, Plot.Legend.SLab(SymbolIdx).Title, StringTable.ReadString(50526), LineVariant)
+                    AxisHelper.EditTextButton(Button82, Plot.Legend.SymbolLabels(SymbolIdx).Title, StringTable.ReadString(50526), LineVariant)
                 Case Button73.Name
                     HelpContextId = 42
                     SymbolIdx = _sLabIndexes(CheckedListBox2.SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & SymbolIdx.ToString & StringTable.ReadString(50403), Plot.Legend.SLab(SymbolIdx).Title, LineVariant)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & SymbolIdx.ToString & StringTable.ReadString(50403), Plot.Legend.SymbolLabels(SymbolIdx).Title, LineVariant)
                 Case Button422.Name
                     HelpContextId = 201
                     AxisHelper.EditTickmarks(0, Button422, Plot.Axis(0).Line, Plot.Axis(0).TickMajor, StringTable.ReadString(50646), 0, LineVariant)
@@ -312,7 +312,7 @@ Partial Public NotInheritable Class QCPlotFrm
                     For i = 0 To Plot.Legend.NumVLab
                         ' Each label is cloned so the snapshot stays unchanged while the legend
                         ' array is rebuilt.
-                        SavedVLab(i) = CType(Plot.Legend.VLab(i).Clone, LegendGroupType)
+                        SavedVLab(i) = CType(Plot.Legend.ValueLabels2(i).Clone, LegendGroupType)
                     Next
                     ' The value labels are laid out as slots 0 to NumLines for lines, followed by
                     ' one slot per extra line. For example, with NumLines going from 2 to 3 and
@@ -323,21 +323,21 @@ Partial Public NotInheritable Class QCPlotFrm
                     ' ReDim without Preserve replaces VLab with a new array of empty slots, which
                     ' is why every existing label was cloned into SavedVLab first. Reading them
                     ' after this line would only find the empty slots.
-                    ReDim Plot.Legend.VLab(Plot.Legend.NumVLab)
+                    ReDim Plot.Legend.ValueLabels2(Plot.Legend.NumVLab)
                     k = 0
                     For i = 0 To Plot.NumLines
                         If i < Plot.NumLines Then
-                            Plot.Legend.VLab(i) = CType(SavedVLab(i).Clone, LegendGroupType)
+                            Plot.Legend.ValueLabels2(i) = CType(SavedVLab(i).Clone, LegendGroupType)
                         Else
                             ' The slot for the new line is not copied from SavedVLab. It is filled
                             ' by ConfigureLegendGroup, using the new line's index.
-                            PlotRenderer3.ConfigureLegendGroup(3, Plot.NumLines, Plot.Legend.VLab(i))
+                            PlotRenderer3.ConfigureLegendGroup(3, Plot.NumLines, Plot.Legend.ValueLabels2(i))
                         End If
                         k += 1
                     Next
                     'Move Extra Labels  to accommodate new line
                     For i = 1 To Plot.NumExtraLines
-                        Plot.Legend.VLab(i + Plot.NumLines) = CType(SavedVLab(i + Plot.NumLines - 1).Clone, LegendGroupType)
+                        Plot.Legend.ValueLabels2(i + Plot.NumLines) = CType(SavedVLab(i + Plot.NumLines - 1).Clone, LegendGroupType)
                     Next
 
                     ' List positions are one less than array slots, following the SelectedIndex +
@@ -353,7 +353,7 @@ Partial Public NotInheritable Class QCPlotFrm
                         ' The same index Q1 is removed from Line and from VLab, which keeps each
                         ' line next to its legend label.
                         PlotFormFactory.RemoveArrayItem(Plot.NumLines, Q1, Plot.Line)
-                        PlotFormFactory.RemoveArrayItem(Plot.Legend.NumVLab, Q1, Plot.Legend.VLab)
+                        PlotFormFactory.RemoveArrayItem(Plot.Legend.NumVLab, Q1, Plot.Legend.ValueLabels2)
                         FillLinesList((Plot.NumLines - 1))
                         FillLegendList((Plot.NumLines - 1))
                     End If
@@ -400,8 +400,8 @@ Partial Public NotInheritable Class QCPlotFrm
                         ' The legend keeps one symbol label per extra-symbol reference, so NumSLab
                         ' follows NumRefs.
                         Plot.Legend.NumSLab = Plot.ExtraSymbols.NumRefs
-                        ReDim Preserve Plot.Legend.SLab(Plot.ExtraSymbols.NumRefs)
-                        PlotRenderer3.ConfigureLegendGroup(4, Plot.ExtraSymbols.NumRefs, Plot.Legend.SLab(Plot.ExtraSymbols.NumRefs)) : FillSymbolsList(R1)
+                        ReDim Preserve Plot.Legend.SymbolLabels(Plot.ExtraSymbols.NumRefs)
+                        PlotRenderer3.ConfigureLegendGroup(4, Plot.ExtraSymbols.NumRefs, Plot.Legend.SymbolLabels(Plot.ExtraSymbols.NumRefs)) : FillSymbolsList(R1)
                         FillRefsList(Plot.ExtraSymbols.NumRefs)
                     End With
                 Case Button63.Name
@@ -421,7 +421,7 @@ Partial Public NotInheritable Class QCPlotFrm
                         PlotFormFactory.RemoveArrayItem(Plot.ExtraSymbols.NumGroups, Q1, Plot.ExtraSymbols.Group)
                         PlotFormFactory.RemoveArrayItem(Plot.ExtraSymbols.NumRefs, Q1, Plot.ExtraSymbols.Ref)
                         PlotFormFactory.RemoveArrayItem(R, Q1, Plot.ExtraSymbols.Value)
-                        PlotFormFactory.RemoveArrayItem(Plot.Legend.NumSLab, Q1, Plot.Legend.SLab)
+                        PlotFormFactory.RemoveArrayItem(Plot.Legend.NumSLab, Q1, Plot.Legend.SymbolLabels)
                         FillSymbolsList(C)
                         FillRefsList(C)
                     End If

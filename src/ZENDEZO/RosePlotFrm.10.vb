@@ -49,24 +49,24 @@ Partial Public Class RosePlotFrm
                 ' List position follows the legend's display order; GroupOrder turns it into the
                 ' GLab index.
                 Dim L As Integer = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
-                _rosePlot.Legend.GLab(L).TxT.Text = GetTextBox06().Text
+                _rosePlot.Legend.GroupLabels(L).TxT.Text = GetTextBox06().Text
             Case GetTextBox1().Name
                 ' _groupIds, _indexesC and _indexesB likewise turn list positions into label
                 ' indexes.
-                _rosePlot.Legend.TLab(_groupIds(GetCheckedListBox1().SelectedIndex + 1)).CombiningText = GetTextBox1().Text
+                _rosePlot.Legend.TextLabels(_groupIds(GetCheckedListBox1().SelectedIndex + 1)).CombiningText = GetTextBox1().Text
             Case TextBoxNC2().Name
-                _rosePlot.Legend.VLab(_indexesC(CheckedListBox2().SelectedIndex + 1)).TxT.Text = TextBoxNC2().Text
+                _rosePlot.Legend.ValueLabels2(_indexesC(CheckedListBox2().SelectedIndex + 1)).TxT.Text = TextBoxNC2().Text
             Case GetTextBoxSlot48().Name
-                _rosePlot.Legend.SLab(_indexesB(CheckedListBox1().SelectedIndex + 1)).TxT.Text = GetTextBoxSlot48().Text
+                _rosePlot.Legend.SymbolLabels(_indexesB(CheckedListBox1().SelectedIndex + 1)).TxT.Text = GetTextBoxSlot48().Text
             Case GetTextBox12().Name
                 Dim L As Integer = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
-                _rosePlot.Legend.GLab(L).Title.Text = GetTextBox12().Text
+                _rosePlot.Legend.GroupLabels(L).Title.Text = GetTextBox12().Text
             Case GetTextBox2().Name
-                _rosePlot.Legend.TLab(_groupIds(GetCheckedListBox1().SelectedIndex + 1)).Title.Text = GetTextBox2().Text
+                _rosePlot.Legend.TextLabels(_groupIds(GetCheckedListBox1().SelectedIndex + 1)).Title.Text = GetTextBox2().Text
             Case TextBoxNC1().Name
-                _rosePlot.Legend.VLab(_indexesC(CheckedListBox2().SelectedIndex + 1)).Title.Text = TextBoxNC1().Text
+                _rosePlot.Legend.ValueLabels2(_indexesC(CheckedListBox2().SelectedIndex + 1)).Title.Text = TextBoxNC1().Text
             Case GetTextBoxSlot38().Name
-                _rosePlot.Legend.SLab(_indexesB(CheckedListBox1().SelectedIndex + 1)).Title.Text = GetTextBoxSlot38().Text
+                _rosePlot.Legend.SymbolLabels(_indexesB(CheckedListBox1().SelectedIndex + 1)).Title.Text = GetTextBoxSlot38().Text
             Case Else
                 ' No setting is written here; only the group list is refilled, and the plot is
                 ' still redrawn.

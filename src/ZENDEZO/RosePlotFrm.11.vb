@@ -72,43 +72,43 @@ Partial Public NotInheritable Class RosePlotFrm
                 Case get_SpinBox02().Name
                     _rosePlot.Legend.ShiftH = get_SpinBox02().Value
                 Case SpinBoxNC1().Name
-                    _rosePlot.Legend.SLab(0).SymbolSize = SpinBoxNC1().Value
+                    _rosePlot.Legend.SymbolLabels(0).SymbolSize = SpinBoxNC1().Value
                 Case GetSpinBoxSlot45().Name
                     ' _indexesB maps the row + 1 to an SLab index. Entry 0 of SLab is set only by
                     ' SpinBoxNC1.
-                    _rosePlot.Legend.SLab(_indexesB(CheckedListBox1().SelectedIndex + 1)).SymbolSize = GetSpinBoxSlot45().Value
+                    _rosePlot.Legend.SymbolLabels(_indexesB(CheckedListBox1().SelectedIndex + 1)).SymbolSize = GetSpinBoxSlot45().Value
                 Case GetSpinBox04().Name
-                    _rosePlot.Legend.GLab(0).SymbolSize = GetSpinBox04().Value
+                    _rosePlot.Legend.GroupLabels(0).SymbolSize = GetSpinBox04().Value
                 Case GetThirdSpinBox().Name
                     ' GroupOrder turns the shown row into the group index, so a reordered legend
                     ' still edits the group the user picked.
                     g = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
-                    _rosePlot.Legend.GLab(g).SymbolSize = GetThirdSpinBox().Value
+                    _rosePlot.Legend.GroupLabels(g).SymbolSize = GetThirdSpinBox().Value
                 Case GetSpinBox102().Name
                     d = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
-                    _rosePlot.Legend.GLab(d).VerticalSpace = GetSpinBox102().Value
+                    _rosePlot.Legend.GroupLabels(d).VerticalSpace = GetSpinBox102().Value
                 Case GetSpinBox1().Name
-                    _rosePlot.Legend.TLab(_groupIds(GetCheckedListBox1().SelectedIndex + 1)).VerticalSpace = GetSpinBox1().Value
+                    _rosePlot.Legend.TextLabels(_groupIds(GetCheckedListBox1().SelectedIndex + 1)).VerticalSpace = GetSpinBox1().Value
                 Case SpinBoxNC2().Name
-                    _rosePlot.Legend.VLab(_indexesC(CheckedListBox2().SelectedIndex + 1)).VerticalSpace = SpinBoxNC2().Value
+                    _rosePlot.Legend.ValueLabels2(_indexesC(CheckedListBox2().SelectedIndex + 1)).VerticalSpace = SpinBoxNC2().Value
                 Case GetSpinBoxSlot41().Name
-                    _rosePlot.Legend.SLab(_indexesB(CheckedListBox1().SelectedIndex + 1)).VerticalSpace = GetSpinBoxSlot41().Value
+                    _rosePlot.Legend.SymbolLabels(_indexesB(CheckedListBox1().SelectedIndex + 1)).VerticalSpace = GetSpinBoxSlot41().Value
                 Case GetSpinBoxSlot17().Name
-                    _rosePlot.Legend.TLab(0).Width = GetSpinBoxSlot17().Value
+                    _rosePlot.Legend.TextLabels(0).Width = GetSpinBoxSlot17().Value
                 Case GetSpinBoxSlot03().Name
-                    _rosePlot.Legend.TLab(_groupIds(GetCheckedListBox1().SelectedIndex + 1)).Width = GetSpinBoxSlot03().Value
+                    _rosePlot.Legend.TextLabels(_groupIds(GetCheckedListBox1().SelectedIndex + 1)).Width = GetSpinBoxSlot03().Value
                 Case GetSpinBoxSlot19().Name
-                    _rosePlot.Legend.TLab(0).Length = GetSpinBoxSlot19().Value
+                    _rosePlot.Legend.TextLabels(0).Length = GetSpinBoxSlot19().Value
                 Case GetSpinBox2().Name
-                    _rosePlot.Legend.TLab(_groupIds(GetCheckedListBox1().SelectedIndex + 1)).Length = GetSpinBox2().Value
+                    _rosePlot.Legend.TextLabels(_groupIds(GetCheckedListBox1().SelectedIndex + 1)).Length = GetSpinBox2().Value
                 Case SpinBoxNC5().Name
-                    _rosePlot.Legend.VLab(0).Width = SpinBoxNC5().Value
+                    _rosePlot.Legend.ValueLabels2(0).Width = SpinBoxNC5().Value
                 Case SpinBoxNC4().Name
-                    _rosePlot.Legend.VLab(_indexesC(CheckedListBox2().SelectedIndex + 1)).Width = SpinBoxNC4().Value
+                    _rosePlot.Legend.ValueLabels2(_indexesC(CheckedListBox2().SelectedIndex + 1)).Width = SpinBoxNC4().Value
                 Case SpinBoxNC6().Name
-                    _rosePlot.Legend.VLab(0).Length = SpinBoxNC6().Value
+                    _rosePlot.Legend.ValueLabels2(0).Length = SpinBoxNC6().Value
                 Case SpinBoxNC3().Name
-                    _rosePlot.Legend.VLab(_indexesC(CheckedListBox2().SelectedIndex + 1)).Length = SpinBoxNC3().Value
+                    _rosePlot.Legend.ValueLabels2(_indexesC(CheckedListBox2().SelectedIndex + 1)).Length = SpinBoxNC3().Value
                 Case GetSpinBoxNc1().Name
                     ' Box numbers do not follow margin order: Nc4 sets 0, Nc3 sets 1, Nc1 sets 2
                     ' and Nc2 sets 3.

@@ -167,10 +167,10 @@ Partial Public NotInheritable Class RosePlotFrm
             ElseIf Name = GetComboBox8().Name Then
                 ' _groupIds is read one past the list row, so row 0 maps to _groupIds(1).
                 Group = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
-                _rosePlot.Legend.TLab(Group).ShowSymbols = GetComboBox8().SelectedIndex
+                _rosePlot.Legend.TextLabels(Group).ShowSymbols = GetComboBox8().SelectedIndex
             ElseIf Name = GetComboBox9().Name Then
                 Group = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
-                _rosePlot.Legend.TLab(Group).LabelOrder = GetComboBox9().SelectedIndex
+                _rosePlot.Legend.TextLabels(Group).LabelOrder = GetComboBox9().SelectedIndex
             ElseIf Name = GetComboBox80().Name Then
                 _rosePlot.Legend.EntryDirection = GetComboBox80().SelectedIndex
             ElseIf Name = GetComboBox74().Name Then

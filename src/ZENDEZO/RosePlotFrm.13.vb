@@ -356,7 +356,7 @@ Partial Public NotInheritable Class RosePlotFrm
          If _rosePlot.Line(i).Active = 1 Then
             j = j + 1
             _indexesC(j) = i
-            If _rosePlot.Legend.VLab(i).Show = 0 Then
+            If _rosePlot.Legend.ValueLabels2(i).Show = 0 Then
                tempLineActive = False
             Else
                tempLineActive = True
@@ -369,12 +369,12 @@ Partial Public NotInheritable Class RosePlotFrm
       Do While i <= _rosePlot.Legend.NumVLab
          j = j + 1
          _indexesC(j) = i
-         If _rosePlot.Legend.VLab(i).Show = 0 Then
+         If _rosePlot.Legend.ValueLabels2(i).Show = 0 Then
             tempLineActive = False
          Else
             tempLineActive = True
          End If
-         CheckedListBox2.Items.Add(_rosePlot.Legend.VLab(i).RefLineLabel, tempLineActive)
+         CheckedListBox2.Items.Add(_rosePlot.Legend.ValueLabels2(i).RefLineLabel, tempLineActive)
          i = i + 1
       Loop
 

@@ -57,7 +57,7 @@ Partial Public NotInheritable Class RosePlotFrm
             AtFirst = True
             ' GLab is indexed through GroupOrder, so each row's check state belongs to the group
             ' shown in that row, not to group I.
-            If _rosePlot.Legend.GLab(_rosePlot.Legend.GroupOrder(I)).Show = 0 Then AtFirst = False
+            If _rosePlot.Legend.GroupLabels(_rosePlot.Legend.GroupOrder(I)).Show = 0 Then AtFirst = False
 
             ' Display the group label.
             GetCheckedList1().Items.Add(TempStr, AtFirst)
@@ -112,7 +112,7 @@ Partial Public NotInheritable Class RosePlotFrm
                 ' references 2 and 5 active, _indexesB(1)=2 and _indexesB(2)=5, and D=5 selects
                 ' row index 1.
                 _indexesB(J) = I
-                If _rosePlot.Legend.SLab(I).Show = 0 Then
+                If _rosePlot.Legend.SymbolLabels(I).Show = 0 Then
                     AtFirst = False
                 Else
                     AtFirst = True

@@ -278,64 +278,64 @@ Partial Public Class RosePlotFrm
         ' The item's check state is written back to Show before the controls are refreshed, so
         ' this handler also saves that state.
         If Checked = False Then
-            _rosePlot.Legend.GLab(CIndex).Show = 0
+            _rosePlot.Legend.GroupLabels(CIndex).Show = 0
             GetPanel09().Enabled = False
         Else
-            _rosePlot.Legend.GLab(CIndex).Show = 1
+            _rosePlot.Legend.GroupLabels(CIndex).Show = 1
             GetPanel09().Enabled = True
         End If
 
 
         ' Each flag below is shown as checked for any nonzero value.
-        If _rosePlot.Legend.GLab(CIndex).CustomFont = 0 Then
+        If _rosePlot.Legend.GroupLabels(CIndex).CustomFont = 0 Then
             GetCheckBox02().Checked = False
         Else
             GetCheckBox02().Checked = True
         End If
 
-        If _rosePlot.Legend.GLab(CIndex).CustomLabel = 0 Then
+        If _rosePlot.Legend.GroupLabels(CIndex).CustomLabel = 0 Then
             GetCheckBox01().Checked = False
         Else
             GetCheckBox01().Checked = True
         End If
 
-        If _rosePlot.Legend.GLab(CIndex).CustomLayout = 0 Then
+        If _rosePlot.Legend.GroupLabels(CIndex).CustomLayout = 0 Then
             GetCheckBox03().Checked = False
         Else
             GetCheckBox03().Checked = True
         End If
 
-        If _rosePlot.Legend.GLab(CIndex).CustomTitle = 0 Then
+        If _rosePlot.Legend.GroupLabels(CIndex).CustomTitle = 0 Then
             GetCheckBox1().Checked = False
         Else
             GetCheckBox1().Checked = True
         End If
 
-        If _rosePlot.Legend.GLab(CIndex).CustomSize = 0 Then
+        If _rosePlot.Legend.GroupLabels(CIndex).CustomSize = 0 Then
             GetCheckBox62().Checked = False
         Else
             GetCheckBox62().Checked = True
         End If
 
-        If _rosePlot.Legend.GLab(CIndex).NewColumn = 0 Then
+        If _rosePlot.Legend.GroupLabels(CIndex).NewColumn = 0 Then
             GetCheckBox82().Checked = False
         Else
             GetCheckBox82().Checked = True
         End If
 
-        If _rosePlot.Legend.GLab(CIndex).ShowVertSpace = 0 Then
+        If _rosePlot.Legend.GroupLabels(CIndex).ShowVertSpace = 0 Then
             GetCheckBox104().Checked = False
         Else
             GetCheckBox104().Checked = True
         End If
 
-        GetTextBox06().Text = _rosePlot.Legend.GLab(CIndex).TxT.Text
-        GetTextBox12().Text = _rosePlot.Legend.GLab(CIndex).Title.Text
+        GetTextBox06().Text = _rosePlot.Legend.GroupLabels(CIndex).TxT.Text
+        GetTextBox12().Text = _rosePlot.Legend.GroupLabels(CIndex).Title.Text
 
         ' SymbolSize and VerticalSpace go straight into the spin boxes, so a stored value outside
         ' their range fails here.
-        GetThirdSpinBox().Value = _rosePlot.Legend.GLab(CIndex).SymbolSize
-        GetSpinBox102().Value = _rosePlot.Legend.GLab(CIndex).VerticalSpace
+        GetThirdSpinBox().Value = _rosePlot.Legend.GroupLabels(CIndex).SymbolSize
+        GetSpinBox102().Value = _rosePlot.Legend.GroupLabels(CIndex).VerticalSpace
 
     End Sub
 

@@ -42,7 +42,7 @@ Partial Public NotInheritable Class RosePlotFrm
 			' ComboBoxNC.
 			SetComboBoxSlot08(DirectCast(targetCombo, RenlevoControls.ComboBoxNC))
 
-			With _rosePlot.Legend.TLab(ItemNumber)
+			With _rosePlot.Legend.TextLabels(ItemNumber)
 				' Unlike the value label handler, this one writes the row's checked state into
 				' Show before loading the rest.
 				If a_Check = False Then
@@ -121,7 +121,7 @@ Partial Public NotInheritable Class RosePlotFrm
 		' Accepts ids only from 1 to NumVLab. Show is read here, so checking a value label row
 		' does not change it.
 		If ItemNumber <= _rosePlot.Legend.NumVLab And ItemNumber > 0 Then
-			With _rosePlot.Legend.VLab(ItemNumber)
+			With _rosePlot.Legend.ValueLabels2(ItemNumber)
 				If .Show = 0 Then
 					PanelNC5().Enabled = False
 				Else
@@ -181,7 +181,7 @@ Partial Public NotInheritable Class RosePlotFrm
 		Dim ItemNumber As Integer = _indexesB(i + 1)
 		If ItemNumber <= _rosePlot.Legend.NumSLab And ItemNumber > 0 Then
 
-			With _rosePlot.Legend.SLab(ItemNumber)
+			With _rosePlot.Legend.SymbolLabels(ItemNumber)
 				If a_Check = False Then
 					.Show = 0
 					GetPanelSlot34().Enabled = False

@@ -192,7 +192,7 @@ Partial Public NotInheritable Class RosePlotFrm
 
 		_rosePlot.Legend.NumSLab = _rosePlot.ExtraSymbols.NumRefs
 		' Preserve keeps existing symbol labels and sizes the array to NumRefs + 1 entries.
-		ReDim Preserve _rosePlot.Legend.SLab(_rosePlot.ExtraSymbols.NumRefs)
+		ReDim Preserve _rosePlot.Legend.SymbolLabels(_rosePlot.ExtraSymbols.NumRefs)
 
 		FillSymbolList(SubGraph)
 	End Sub
@@ -244,18 +244,18 @@ Partial Public NotInheritable Class RosePlotFrm
 		Dim R As Integer
 
 		For I = 0 To _rosePlot.Legend.NumVLab
-			OldLabels(I) = CType(_rosePlot.Legend.VLab(I).Clone(), LegendStructures.LegendGroupType)
+			OldLabels(I) = CType(_rosePlot.Legend.ValueLabels2(I).Clone(), LegendStructures.LegendGroupType)
 		Next I
 
 		' Example: NumLines = 3 and NumExtraLines = 2 give NumVLab = 5, with reference lines at
 		' indices 4 and 5.
 		_rosePlot.Legend.NumVLab = _rosePlot.NumLines + _rosePlot.NumExtraLines
-		ReDim _rosePlot.Legend.VLab(_rosePlot.Legend.NumVLab)
+		ReDim _rosePlot.Legend.ValueLabels2(_rosePlot.Legend.NumVLab)
 
 		' Entries 0..NumLines are kept by position. OldCount must be at least NumLines for this
 		' copy.
 		For J = 0 To _rosePlot.NumLines
-			_rosePlot.Legend.VLab(J) = CType(OldLabels(J).Clone(), LegendStructures.LegendGroupType)
+			_rosePlot.Legend.ValueLabels2(J) = CType(OldLabels(J).Clone(), LegendStructures.LegendGroupType)
 		Next J
 
 		LineIndex = _rosePlot.NumLines
@@ -271,9 +271,9 @@ Partial Public NotInheritable Class RosePlotFrm
 			Next R
 			LineIndex += 1
 			If Match > 0 Then
-				_rosePlot.Legend.VLab(LineIndex) = CType(OldLabels(Match).Clone(), LegendStructures.LegendGroupType)
+				_rosePlot.Legend.ValueLabels2(LineIndex) = CType(OldLabels(Match).Clone(), LegendStructures.LegendGroupType)
 			Else
-				With _rosePlot.Legend.VLab(LineIndex)
+				With _rosePlot.Legend.ValueLabels2(LineIndex)
 					.TxT.SetItem(1, Label)
 					.TxT.SetCount(1)
 					.Title.SetItem(1, StringTable.ReadString(50523))

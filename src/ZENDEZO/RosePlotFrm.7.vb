@@ -106,7 +106,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
             chk = GetCheckBox82()
             ' Stores NewColumn for the selected group only. No panel depends on this flag.
-            Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Legend.GLab(V1).NewColumn)
+            Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Legend.GroupLabels(V1).NewColumn)
             Call SetCheckBox83(CType(chk, CheckBoxNC))
 
             'IDs for Legend Title New Column
@@ -116,7 +116,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBox7()
             ' Stores NewColumn for the selected TLab entry only. No panel depends on this flag.
-            Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Legend.TLab(V1).NewColumn)
+            Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Legend.TextLabels(V1).NewColumn)
             Call SetCheckBox7(CType(chk, CheckBoxNC))
 
             'IDs for Legend Variable New Column
@@ -125,7 +125,7 @@ Partial Public NotInheritable Class RosePlotFrm
             ' one.
             V1 = _indexesC(CheckedListBox2().SelectedIndex + 1)
             chk = CheckBoxNC3()
-            Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Legend.VLab(V1).NewColumn)
+            Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Legend.ValueLabels2(V1).NewColumn)
             Call CheckBoxNC3(CType(chk, CheckBoxNC))
 
             'IDs for Legend SubTitle New Column
@@ -134,7 +134,7 @@ Partial Public NotInheritable Class RosePlotFrm
             ' one.
             V1 = _indexesB(CheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot43()
-            Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Legend.SLab(V1).NewColumn)
+            Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Legend.SymbolLabels(V1).NewColumn)
             Call SetCheckBoxSlot43(CType(chk, CheckBoxNC))
 
             'IDs for Legend Show Vertical Legend Label Spacing
@@ -144,7 +144,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
             chk = GetCheckBox104()
             pnl = GetPanel100()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GLab(V1).ShowVertSpace)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GroupLabels(V1).ShowVertSpace)
             Call SetPanel101(CType(pnl, PanelNC))
             Call SetCheckBox105(CType(chk, CheckBoxNC))
 
@@ -155,7 +155,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBox6()
             pnl = GetPanel11()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TLab(V1).ShowVertSpace)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TextLabels(V1).ShowVertSpace)
             Call SetPanel11(CType(pnl, PanelNC))
             Call SetCheckBox6(CType(chk, CheckBoxNC))
 
@@ -166,7 +166,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _indexesC(CheckedListBox2().SelectedIndex + 1)
             chk = CheckBoxNC2()
             pnl = PanelNC7()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.VLab(V1).ShowVertSpace)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.ValueLabels2(V1).ShowVertSpace)
             Call PanelNC7(CType(pnl, PanelNC))
             Call CheckBoxNC2(CType(chk, CheckBoxNC))
 
@@ -177,7 +177,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _indexesB(CheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot42()
             pnl = GetPanelSlot40()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.SLab(V1).ShowVertSpace)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.SymbolLabels(V1).ShowVertSpace)
             Call SetPanelSlot40(CType(pnl, PanelNC))
             Call SetCheckBoxSlot42(CType(chk, CheckBoxNC))
 
@@ -186,7 +186,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
             chk = GetCheckBox1()
             pnl = GetPanel2()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GLab(V1).CustomTitle)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GroupLabels(V1).CustomTitle)
             Call SetPanel2(CType(pnl, PanelNC))
             Call SetCheckBox1(CType(chk, CheckBoxNC))
 
@@ -196,7 +196,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V2 = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBox5()
             pnl = GetPanel10()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TLab(V2).CustomTitle)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TextLabels(V2).CustomTitle)
             Call SetPanel10(CType(pnl, PanelNC))
             Call SetCheckBox5(CType(chk, CheckBoxNC))
 
@@ -206,7 +206,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V3 = _indexesC(CheckedListBox2().SelectedIndex + 1)
             chk = CheckBoxNC1()
             pnl = PanelNC6()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.VLab(V3).CustomTitle)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.ValueLabels2(V3).CustomTitle)
             Call PanelNC6(CType(pnl, PanelNC))
             Call CheckBoxNC1(CType(chk, CheckBoxNC))
 
@@ -216,7 +216,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V4 = _indexesB(CheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot39()
             pnl = GetPanelSlot35()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.SLab(V4).CustomTitle)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.SymbolLabels(V4).CustomTitle)
             Call SetPanelSlot35(CType(pnl, PanelNC))
             Call SetCheckBoxSlot39(CType(chk, CheckBoxNC))
 
@@ -239,7 +239,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
             chk = GetCheckBox02()
             pnl = GetPanel07()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GLab(V1).CustomFont)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GroupLabels(V1).CustomFont)
             Call SetPanel07(CType(pnl, PanelNC))
             Call SetCheckBox02(CType(chk, CheckBoxNC))
 
@@ -248,7 +248,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
             chk = GetCheckBox01()
             pnl = GetPanel08()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GLab(V1).CustomLabel)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GroupLabels(V1).CustomLabel)
             Call SetPanel08(CType(pnl, PanelNC))
             Call SetCheckBox01(CType(chk, CheckBoxNC))
 
@@ -257,7 +257,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
             chk = GetCheckBox03()
             pnl = GetPanel06()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GLab(V1).CustomLayout)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GroupLabels(V1).CustomLayout)
             Call SetPanel06(CType(pnl, PanelNC))
             Call SetCheckBox03(CType(chk, CheckBoxNC))
 
@@ -266,7 +266,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
             chk = GetCheckBox62()
             pnl = GetPanel64()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GLab(V1).CustomSize)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GroupLabels(V1).CustomSize)
             Call SetPanel65(CType(pnl, PanelNC))
             Call SetCheckBox63(CType(chk, CheckBoxNC))
 
@@ -277,7 +277,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot13()
             pnl = GetPanelSlot06()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TLab(V1).CustomFont)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TextLabels(V1).CustomFont)
             Call SetPanelSlot06(CType(pnl, PanelNC))
             Call SetCheckBoxSlot13(CType(chk, CheckBoxNC))
 
@@ -286,7 +286,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBox4()
             pnl = GetPanel8()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TLab(V1).ShowByGroups)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TextLabels(V1).ShowByGroups)
             Call SetPanel8(CType(pnl, PanelNC))
             Call SetCheckBox4(CType(chk, CheckBoxNC))
 
@@ -295,7 +295,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot12()
             pnl = GetPanelSlot04()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TLab(V1).CustomLayout)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TextLabels(V1).CustomLayout)
             Call SetPanelSlot04(CType(pnl, PanelNC))
             Call SetCheckBoxSlot12(CType(chk, CheckBoxNC))
 
@@ -304,7 +304,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot11()
             pnl = GetPanelSlot02()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TLab(V1).CustomWidth)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TextLabels(V1).CustomWidth)
             Call SetPanelSlot02(CType(pnl, PanelNC))
             Call SetCheckBoxSlot11(CType(chk, CheckBoxNC))
 
@@ -313,7 +313,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot10()
             pnl = GetPanel122()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TLab(V1).CustomLength)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TextLabels(V1).CustomLength)
             Call SetPanel122(CType(pnl, PanelNC))
             Call SetCheckBoxSlot10(CType(chk, CheckBoxNC))
 
@@ -324,7 +324,7 @@ Partial Public NotInheritable Class RosePlotFrm
             j = _indexesC(CheckedListBox2().SelectedIndex + 1)
             chk = CheckBoxNC7()
             pnl = PanelNC11()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.VLab(j).CustomFont)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.ValueLabels2(j).CustomFont)
             Call PanelNC11(CType(pnl, PanelNC))
             Call CheckBoxNC7(CType(chk, CheckBoxNC))
 
@@ -333,7 +333,7 @@ Partial Public NotInheritable Class RosePlotFrm
             j = _indexesC(CheckedListBox2().SelectedIndex + 1)
             chk = CheckBoxNC6()
             pnl = PanelNC10()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.VLab(j).CustomLayout)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.ValueLabels2(j).CustomLayout)
             Call PanelNC10(CType(pnl, PanelNC))
             Call CheckBoxNC6(CType(chk, CheckBoxNC))
 
@@ -342,7 +342,7 @@ Partial Public NotInheritable Class RosePlotFrm
             j = _indexesC(CheckedListBox2().SelectedIndex + 1)
             chk = CheckBoxNC5()
             pnl = PanelNC9()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.VLab(j).CustomWidth)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.ValueLabels2(j).CustomWidth)
             Call PanelNC9(CType(pnl, PanelNC))
             Call CheckBoxNC5(CType(chk, CheckBoxNC))
 
@@ -351,7 +351,7 @@ Partial Public NotInheritable Class RosePlotFrm
             j = _indexesC(CheckedListBox2().SelectedIndex + 1)
             chk = CheckBoxNC4()
             pnl = PanelNC8()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.VLab(j).CustomLength)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.ValueLabels2(j).CustomLength)
             Call PanelNC8(CType(pnl, PanelNC))
             Call CheckBoxNC4(CType(chk, CheckBoxNC))
 
@@ -361,7 +361,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _indexesB(CheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot55()
             pnl = GetPanelSlot51()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.SLab(V1).CustomFont)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.SymbolLabels(V1).CustomFont)
             Call SetPanelSlot51(CType(pnl, PanelNC))
             Call CheckBoxNC8(CType(chk, CheckBoxNC))
 
@@ -370,7 +370,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _indexesB(CheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot54()
             pnl = GetPanelSlot49()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.SLab(V1).CustomLayout)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.SymbolLabels(V1).CustomLayout)
             Call SetPanelSlot49(CType(pnl, PanelNC))
             Call SetCheckBoxSlot54(CType(chk, CheckBoxNC))
 
@@ -379,7 +379,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _indexesB(CheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot47()
             pnl = GetPanelSlot44()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.SLab(V1).CustomSize)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.SymbolLabels(V1).CustomSize)
             Call SetPanelSlot44(CType(pnl, PanelNC))
             Call SetCheckBoxSlot47(CType(chk, CheckBoxNC))
 

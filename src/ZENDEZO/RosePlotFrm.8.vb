@@ -49,101 +49,101 @@ Namespace ZENDEZO
         Case GetButtonSlot102().Name : _legendIndexCurrent = 8 : editButton = GetButtonSlot102() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Labs.Title2(1), StringTable.ReadString(48776), _drawOrderCount) : SetButtonSlot103(DirectCast(editButton, RenlevoControls.ButtonNC))
         Case GetButtonSlot024().Name : _legendIndexCurrent = 9 : editButton = GetButtonSlot024() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.Label, StringTable.ReadString(48847), _drawOrderCount) : SetButtonSlot025(DirectCast(editButton, RenlevoControls.ButtonNC))
         Case GetButton96().Name : _legendIndexCurrent = 34 : editButton = GetButton96() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.Label2, StringTable.ReadString(48910), _drawOrderCount) : SetButton97(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButton05().Name : _legendIndexCurrent = 18 : editButton = GetButton05() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.GLab(0).TxT, StringTable.ReadString(49581), _drawOrderCount) : SetButton05(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButton07().Name : _legendIndexCurrent = 19 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), _rosePlot.Legend.GLab(0).TxT, _drawOrderCount)
+        Case GetButton05().Name : _legendIndexCurrent = 18 : editButton = GetButton05() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), _drawOrderCount) : SetButton05(DirectCast(editButton, RenlevoControls.ButtonNC))
+        Case GetButton07().Name : _legendIndexCurrent = 19 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), _rosePlot.Legend.GroupLabels(0).TxT, _drawOrderCount)
         Case GetButton06().Name
           _legendIndexCurrent = 20
           ' The list's SelectedIndex is 0-based and the legend arrays are read one slot higher,
           ' hence the +1. GroupOrder turns a list position into a group index. With no selection,
           ' SelectedIndex is -1 and element 0 is used.
           Dim groupIndex As Integer = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
-          AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & groupIndex.ToString & StringTable.ReadString(49740), _rosePlot.Legend.GLab(groupIndex).TxT, _drawOrderCount)
+          AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & groupIndex.ToString & StringTable.ReadString(49740), _rosePlot.Legend.GroupLabels(groupIndex).TxT, _drawOrderCount)
         Case GetFirstButton().Name
           _legendIndexCurrent = 21
           Dim groupIndex As Integer = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
           editButton = GetFirstButton()
-          AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.GLab(groupIndex).TxT, StringTable.ReadString(49713) & groupIndex.ToString & StringTable.ReadString(49767), _drawOrderCount)
+          AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.GroupLabels(groupIndex).TxT, StringTable.ReadString(49713) & groupIndex.ToString & StringTable.ReadString(49767), _drawOrderCount)
           SetFirstButton(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButtonSlot28().Name : _legendIndexCurrent = 22 : editButton = GetButtonSlot28() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.TLab(0).TxT, StringTable.ReadString(49824) & _statusText & StringTable.ReadString(49767), _drawOrderCount) : SetButtonSlot28(DirectCast(editButton, RenlevoControls.ButtonNC))
+        Case GetButtonSlot28().Name : _legendIndexCurrent = 22 : editButton = GetButtonSlot28() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.TextLabels(0).TxT, StringTable.ReadString(49824) & _statusText & StringTable.ReadString(49767), _drawOrderCount) : SetButtonSlot28(DirectCast(editButton, RenlevoControls.ButtonNC))
         Case GetButtonSlot07().Name
           _legendIndexCurrent = 23
           ' _groupIds maps the selected list row to the TLab index, and _textItems supplies that
           ' entry's name for the dialog caption.
           Dim textIndex As Integer = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
           editButton = GetButtonSlot07()
-          AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.TLab(textIndex).TxT, StringTable.ReadString(49824) & _statusText & StringTable.ReadString(49839) & _textItems(textIndex) & StringTable.ReadString(49844), _drawOrderCount)
+          AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.TextLabels(textIndex).TxT, StringTable.ReadString(49824) & _statusText & StringTable.ReadString(49839) & _textItems(textIndex) & StringTable.ReadString(49844), _drawOrderCount)
           SetButtonSlot07(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButtonSlot27().Name : _legendIndexCurrent = 24 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49824) & _statusText & StringTable.ReadString(49740), _rosePlot.Legend.TLab(0).TxT, _drawOrderCount)
+        Case GetButtonSlot27().Name : _legendIndexCurrent = 24 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49824) & _statusText & StringTable.ReadString(49740), _rosePlot.Legend.TextLabels(0).TxT, _drawOrderCount)
         Case GetButtonSlot05().Name
           _legendIndexCurrent = 25
           Dim textIndex As Integer = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
-          AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49824) & _statusText & StringTable.ReadString(49839) & _textItems(textIndex) & StringTable.ReadString(49903), _rosePlot.Legend.TLab(textIndex).TxT, _drawOrderCount)
-        Case GetPrintButton2().Name : _legendIndexCurrent = 26 : editButton = GetPrintButton2() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.VLab(0).TxT, StringTable.ReadString(49932), _drawOrderCount) : SetPrintButton(DirectCast(editButton, RenlevoControls.ButtonNC))
+          AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49824) & _statusText & StringTable.ReadString(49839) & _textItems(textIndex) & StringTable.ReadString(49903), _rosePlot.Legend.TextLabels(textIndex).TxT, _drawOrderCount)
+        Case GetPrintButton2().Name : _legendIndexCurrent = 26 : editButton = GetPrintButton2() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), _drawOrderCount) : SetPrintButton(DirectCast(editButton, RenlevoControls.ButtonNC))
         Case ButtonNC6().Name
           _legendIndexCurrent = 27
           ' _indexesC maps rows of CheckedListBox2 to VLab indexes; _indexesB below does the same
           ' for CheckedListBox1 and SLab.
           Dim lineIndex As Integer = _indexesC(CheckedListBox2().SelectedIndex + 1)
           editButton = ButtonNC6()
-          AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.VLab(lineIndex).TxT, StringTable.ReadString(50023) & lineIndex.ToString & StringTable.ReadString(49767), _drawOrderCount)
+          AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.ValueLabels2(lineIndex).TxT, StringTable.ReadString(50023) & lineIndex.ToString & StringTable.ReadString(49767), _drawOrderCount)
           ButtonNC6(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetSaveButton().Name : _legendIndexCurrent = 28 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), _rosePlot.Legend.VLab(0).TxT, _drawOrderCount)
+        Case GetSaveButton().Name : _legendIndexCurrent = 28 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), _rosePlot.Legend.ValueLabels2(0).TxT, _drawOrderCount)
         Case ButtonNC5().Name
           _legendIndexCurrent = 29
           Dim lineIndex As Integer = _indexesC(CheckedListBox2().SelectedIndex + 1)
-          AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & lineIndex.ToString & StringTable.ReadString(49740), _rosePlot.Legend.VLab(lineIndex).TxT, _drawOrderCount)
-        Case ButtonNC2().Name : _legendIndexCurrent = 30 : editButton = ButtonNC2() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.SLab(0).TxT, StringTable.ReadString(50121), _drawOrderCount) : ButtonNC2(DirectCast(editButton, RenlevoControls.ButtonNC))
+          AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & lineIndex.ToString & StringTable.ReadString(49740), _rosePlot.Legend.ValueLabels2(lineIndex).TxT, _drawOrderCount)
+        Case ButtonNC2().Name : _legendIndexCurrent = 30 : editButton = ButtonNC2() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), _drawOrderCount) : ButtonNC2(DirectCast(editButton, RenlevoControls.ButtonNC))
         Case GetButtonSlot52().Name
           _legendIndexCurrent = 31
           Dim symbolIndex As Integer = _indexesB(CheckedListBox1().SelectedIndex + 1)
           editButton = GetButtonSlot52()
-          AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.SLab(symbolIndex).TxT, StringTable.ReadString(50216) & symbolIndex.ToString & StringTable.ReadString(49767), _drawOrderCount)
+          AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.SymbolLabels(symbolIndex).TxT, StringTable.ReadString(50216) & symbolIndex.ToString & StringTable.ReadString(49767), _drawOrderCount)
           SetButtonSlot52(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case ButtonNC1().Name : _legendIndexCurrent = 32 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), _rosePlot.Legend.SLab(0).TxT, _drawOrderCount)
+        Case ButtonNC1().Name : _legendIndexCurrent = 32 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), _rosePlot.Legend.SymbolLabels(0).TxT, _drawOrderCount)
         Case GetButtonSlot50().Name
           _legendIndexCurrent = 33
           Dim symbolIndex As Integer = _indexesB(CheckedListBox1().SelectedIndex + 1)
-          AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & symbolIndex.ToString & StringTable.ReadString(49740), _rosePlot.Legend.SLab(symbolIndex).TxT, _drawOrderCount)
+          AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & symbolIndex.ToString & StringTable.ReadString(49740), _rosePlot.Legend.SymbolLabels(symbolIndex).TxT, _drawOrderCount)
         Case GetButton2().Name
           _legendIndexCurrent = 35
           Dim groupIndex As Integer = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
           editButton = GetButton2()
-          AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.GLab(groupIndex).Title, StringTable.ReadString(50322), _drawOrderCount)
+          AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.GroupLabels(groupIndex).Title, StringTable.ReadString(50322), _drawOrderCount)
           SetButton2(DirectCast(editButton, RenlevoControls.ButtonNC))
         Case GetButton12().Name
           _legendIndexCurrent = 36
           Dim groupIndex As Integer = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
-          AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & groupIndex.ToString & StringTable.ReadString(50403), _rosePlot.Legend.GLab(groupIndex).Title, _drawOrderCount)
+          AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & groupIndex.ToString & StringTable.ReadString(50403), _rosePlot.Legend.GroupLabels(groupIndex).Title, _drawOrderCount)
         Case GetButton5().Name
           _legendIndexCurrent = 37
           Dim textIndex As Integer = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
           editButton = GetButton5()
-          AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.TLab(textIndex).Title, StringTable.ReadString(50430), _drawOrderCount)
+          AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.TextLabels(textIndex).Title, StringTable.ReadString(50430), _drawOrderCount)
           SetButton52(DirectCast(editButton, RenlevoControls.ButtonNC))
         Case GetButton4().Name
           _legendIndexCurrent = 38
           Dim textIndex As Integer = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
-          AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49824) & _statusText & StringTable.ReadString(50523) & textIndex.ToString & StringTable.ReadString(50403), _rosePlot.Legend.TLab(textIndex).Title, _drawOrderCount)
+          AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49824) & _statusText & StringTable.ReadString(50523) & textIndex.ToString & StringTable.ReadString(50403), _rosePlot.Legend.TextLabels(textIndex).Title, _drawOrderCount)
         Case ButtonNC4().Name
           _legendIndexCurrent = 39
           Dim lineIndex As Integer = _indexesC(CheckedListBox2().SelectedIndex + 1)
           editButton = ButtonNC4()
-          AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.VLab(lineIndex).Title, StringTable.ReadString(50526), _drawOrderCount)
+          AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.ValueLabels2(lineIndex).Title, StringTable.ReadString(50526), _drawOrderCount)
           ButtonNC4(DirectCast(editButton, RenlevoControls.ButtonNC))
         Case ButtonNC3().Name
           _legendIndexCurrent = 40
           Dim lineIndex As Integer = _indexesC(CheckedListBox2().SelectedIndex + 1)
-          AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) & lineIndex.ToString & StringTable.ReadString(50403), _rosePlot.Legend.VLab(lineIndex).Title, _drawOrderCount)
+          AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) & lineIndex.ToString & StringTable.ReadString(50403), _rosePlot.Legend.ValueLabels2(lineIndex).Title, _drawOrderCount)
         Case GetButtonSlot37().Name
           _legendIndexCurrent = 41
           Dim symbolIndex As Integer = _indexesB(CheckedListBox1().SelectedIndex + 1)
           editButton = ButtonNC4()
-          AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.SLab(symbolIndex).Title, StringTable.ReadString(50526), _drawOrderCount)
+          AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.SymbolLabels(symbolIndex).Title, StringTable.ReadString(50526), _drawOrderCount)
           ButtonNC4(DirectCast(editButton, RenlevoControls.ButtonNC))
         Case GetButtonSlot36().Name
           _legendIndexCurrent = 42
           Dim symbolIndex As Integer = _indexesB(CheckedListBox1().SelectedIndex + 1)
-          AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & symbolIndex.ToString & StringTable.ReadString(50403), _rosePlot.Legend.SLab(symbolIndex).Title, _drawOrderCount)
+          AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & symbolIndex.ToString & StringTable.ReadString(50403), _rosePlot.Legend.SymbolLabels(symbolIndex).Title, _drawOrderCount)
         Case GetButton03().Name : _legendIndexCurrent = 321 : editButton = GetButton03() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Labs.Comments(GetCheckedList4().SelectedIndex + 1), StringTable.ReadString(51897), _drawOrderCount) : SetButton03(DirectCast(editButton, RenlevoControls.ButtonNC))
         ' These two edit number formats, not text, so no button is passed or stored back.
         Case GetNextButton().Name : _legendIndexCurrent = 322 : AxisHelper.EditNumberFormat(StringTable.ReadString(336204), _rosePlot.ReferenceCircleLabelFormat, _drawOrderCount)
@@ -171,23 +171,23 @@ Namespace ZENDEZO
           Dim oldVLabCount As Integer = _rosePlot.Legend.NumVLab
           Dim savedVLab(oldVLabCount) As LegendStructures.LegendGroupType
           For k As Integer = 0 To _rosePlot.Legend.NumVLab
-            savedVLab(k) = CType(_rosePlot.Legend.VLab(k).Clone, LegendStructures.LegendGroupType)
+            savedVLab(k) = CType(_rosePlot.Legend.ValueLabels2(k).Clone, LegendStructures.LegendGroupType)
           Next
           ' Example: NumLines goes from 2 to 3 with 2 extra lines. Saved labels 0..4 become new
           ' labels 0..5: slots 0-2 are copied unchanged, slot 3 is built fresh, and saved 3 and 4
           ' move to 4 and 5.
           _rosePlot.Legend.NumVLab = _rosePlot.NumLines + _rosePlot.NumExtraLines
-          ReDim _rosePlot.Legend.VLab(_rosePlot.Legend.NumVLab)
+          ReDim _rosePlot.Legend.ValueLabels2(_rosePlot.Legend.NumVLab)
           For k As Integer = 0 To _rosePlot.NumLines
             If k < _rosePlot.NumLines Then
-              _rosePlot.Legend.VLab(k) = CType(savedVLab(k).Clone, LegendStructures.LegendGroupType)
+              _rosePlot.Legend.ValueLabels2(k) = CType(savedVLab(k).Clone, LegendStructures.LegendGroupType)
             Else
-              PlotRenderer3.ConfigureLegendGroup(3, _rosePlot.NumLines, _rosePlot.Legend.VLab(k))
+              PlotRenderer3.ConfigureLegendGroup(3, _rosePlot.NumLines, _rosePlot.Legend.ValueLabels2(k))
             End If
           Next
           ' Extra-line labels move up one slot to make room for the new line's label.
           For k As Integer = 1 To _rosePlot.NumExtraLines
-            _rosePlot.Legend.VLab(k + _rosePlot.NumLines) = CType(savedVLab(k + _rosePlot.NumLines - 1).Clone, LegendStructures.LegendGroupType)
+            _rosePlot.Legend.ValueLabels2(k + _rosePlot.NumLines) = CType(savedVLab(k + _rosePlot.NumLines - 1).Clone, LegendStructures.LegendGroupType)
           Next
           ' NumLines - 1 is the new line's row in the 0-based list.
           PopulateLineList(_rosePlot.NumLines - 1)
@@ -198,7 +198,7 @@ Namespace ZENDEZO
           ' index is removed from Line and VLab so the two arrays stay aligned.
           If _rosePlot.NumLines > 1 And lineToDelete >= 0 Then
             PlotFormFactory.RemoveArrayItem(_rosePlot.NumLines, lineToDelete, _rosePlot.Line)
-            PlotFormFactory.RemoveArrayItem(_rosePlot.Legend.NumVLab, lineToDelete, _rosePlot.Legend.VLab)
+            PlotFormFactory.RemoveArrayItem(_rosePlot.Legend.NumVLab, lineToDelete, _rosePlot.Legend.ValueLabels2)
             PopulateLineList(_rosePlot.NumLines - 1)
             PopulateLegendList(_rosePlot.NumLines - 1)
           End If
@@ -248,8 +248,8 @@ Namespace ZENDEZO
           ' SLab is kept at the size of Ref, and the new label is set up for the new reference
           ' index.
           _rosePlot.Legend.NumSLab = _rosePlot.ExtraSymbols.NumRefs
-          ReDim Preserve _rosePlot.Legend.SLab(_rosePlot.ExtraSymbols.NumRefs)
-          PlotRenderer3.ConfigureLegendGroup(4, _rosePlot.ExtraSymbols.NumRefs, _rosePlot.Legend.SLab(_rosePlot.ExtraSymbols.NumRefs))
+          ReDim Preserve _rosePlot.Legend.SymbolLabels(_rosePlot.ExtraSymbols.NumRefs)
+          PlotRenderer3.ConfigureLegendGroup(4, _rosePlot.ExtraSymbols.NumRefs, _rosePlot.Legend.SymbolLabels(_rosePlot.ExtraSymbols.NumRefs))
           FillExtraGroupList(selectedGroup)
           FillSymbolList(_rosePlot.ExtraSymbols.NumRefs)
         Case GetButton6().Name
@@ -268,7 +268,7 @@ Namespace ZENDEZO
             PlotFormFactory.RemoveArrayItem(_rosePlot.ExtraSymbols.NumRefs, groupToDelete, _rosePlot.ExtraSymbols.Ref)
             ' Value is given extraCount, the group count read before Group was shortened.
             PlotFormFactory.RemoveArrayItem(extraCount, groupToDelete, _rosePlot.ExtraSymbols.Value)
-            PlotFormFactory.RemoveArrayItem(_rosePlot.Legend.NumSLab, groupToDelete, _rosePlot.Legend.SLab)
+            PlotFormFactory.RemoveArrayItem(_rosePlot.Legend.NumSLab, groupToDelete, _rosePlot.Legend.SymbolLabels)
             FillExtraGroupList(newSelection)
             FillSymbolList(newSelection)
           End If

@@ -12,7 +12,7 @@ Partial Public NotInheritable Class RosePlotFrm
 			Case GetComboBoxSlot08().Name
 				' List indexes start at 0 but _groupIds starts at 1. With nothing selected,
 				' SelectedIndex is -1, so _groupIds(0) is read.
-				_rosePlot.Legend.TLab(_groupIds(GetCheckedListBox1().SelectedIndex + 1)).TxT.Text = GetComboBoxSlot08().Text
+				_rosePlot.Legend.TextLabels(_groupIds(GetCheckedListBox1().SelectedIndex + 1)).TxT.Text = GetComboBoxSlot08().Text
 			Case GetComboBoxSlot048().Name
 				_rosePlot.Labs.Title1(2).Text = GetComboBoxSlot048().Text
 			Case GetComboBoxSlot042().Name
@@ -100,26 +100,26 @@ Partial Public NotInheritable Class RosePlotFrm
 			Case GetCheckedList1().Name
 				' Group rows map to labels through GroupOrder, so the row index is not the GLab
 				' index. Show holds 1 or 0, and the group's edit panel is enabled to match.
-				If (e.NewValue = CheckState.Unchecked) Then _rosePlot.Legend.GLab(_rosePlot.Legend.GroupOrder(e.Index + 1)).Show = CLng(0) : GetPanel09().Enabled = False Else _rosePlot.Legend.GLab(_rosePlot.Legend.GroupOrder(e.Index + 1)).Show = CLng(1) : GetPanel09().Enabled = True
+				If (e.NewValue = CheckState.Unchecked) Then _rosePlot.Legend.GroupLabels(_rosePlot.Legend.GroupOrder(e.Index + 1)).Show = CLng(0) : GetPanel09().Enabled = False Else _rosePlot.Legend.GroupLabels(_rosePlot.Legend.GroupOrder(e.Index + 1)).Show = CLng(1) : GetPanel09().Enabled = True
 				StartPlotWorker()
 			Case GetCheckedListBox1().Name
 				TextID = _groupIds(e.Index + 1)
 				' IDs outside 1 to NumTLab change nothing, leave the panels as they are and skip
 				' the redraw.
 				If (TextID <= _rosePlot.Legend.NumTLab) And (TextID > 0) Then
-					If (e.NewValue = CheckState.Unchecked) Then _rosePlot.Legend.TLab(TextID).Show = CLng(0) : GetPanel92().Enabled = False : GetPanel72().Enabled = False Else _rosePlot.Legend.TLab(TextID).Show = CLng(1) : GetPanel92().Enabled = True : GetPanel72().Enabled = True
+					If (e.NewValue = CheckState.Unchecked) Then _rosePlot.Legend.TextLabels(TextID).Show = CLng(0) : GetPanel92().Enabled = False : GetPanel72().Enabled = False Else _rosePlot.Legend.TextLabels(TextID).Show = CLng(1) : GetPanel92().Enabled = True : GetPanel72().Enabled = True
 					StartPlotWorker()
 				End If
 			Case CheckedListBox2().Name
 				VarID = _indexesC(e.Index + 1)
 				If (VarID <= _rosePlot.Legend.NumVLab) And (VarID > 0) Then
-					If (e.NewValue = CheckState.Unchecked) Then _rosePlot.Legend.VLab(VarID).Show = CLng(0) : PanelNC5().Enabled = False Else _rosePlot.Legend.VLab(VarID).Show = CLng(1) : PanelNC5().Enabled = True
+					If (e.NewValue = CheckState.Unchecked) Then _rosePlot.Legend.ValueLabels2(VarID).Show = CLng(0) : PanelNC5().Enabled = False Else _rosePlot.Legend.ValueLabels2(VarID).Show = CLng(1) : PanelNC5().Enabled = True
 					StartPlotWorker()
 				End If
 			Case CheckedListBox1().Name
 				SymID = _indexesB(e.Index + 1)
 				If (SymID <= _rosePlot.Legend.NumSLab) And (SymID > 0) Then
-					If (e.NewValue = CheckState.Unchecked) Then _rosePlot.Legend.SLab(SymID).Show = CLng(0) : GetPanelSlot34().Enabled = False Else _rosePlot.Legend.SLab(SymID).Show = CLng(1) : GetPanelSlot34().Enabled = True
+					If (e.NewValue = CheckState.Unchecked) Then _rosePlot.Legend.SymbolLabels(SymID).Show = CLng(0) : GetPanelSlot34().Enabled = False Else _rosePlot.Legend.SymbolLabels(SymID).Show = CLng(1) : GetPanelSlot34().Enabled = True
 					StartPlotWorker()
 				End If
 			Case GetCheckedList2().Name

@@ -125,16 +125,16 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
         Dim Check As Boolean = CheckedListBoxNc4.GetItemChecked(CheckedListBoxNc4.SelectedIndex)
         ' Show is stored as 0 or 1. The settings panel is enabled only while the group is checked.
         If Check = False Then
-            Plot.Legend.GLab(GIndex).Show = 0
+            Plot.Legend.GroupLabels(GIndex).Show = 0
             PanelL.Enabled = False
         Else
-            Plot.Legend.GLab(GIndex).Show = 1
+            Plot.Legend.GroupLabels(GIndex).Show = 1
             PanelL.Enabled = True
         End If
         ' Setting Checked here can raise the check boxes' CheckedChanged handlers.
-        If Plot.Legend.GLab(GIndex).CustomFont = 0 Then CheckBox2.Checked = False Else CheckBox2.Checked = True
-        If Plot.Legend.GLab(GIndex).CustomLabel = 0 Then CheckBox1.Checked = False Else CheckBox1.Checked = True
-        TextBox10.Text = Plot.Legend.GLab(GIndex).TxT.Text
+        If Plot.Legend.GroupLabels(GIndex).CustomFont = 0 Then CheckBox2.Checked = False Else CheckBox2.Checked = True
+        If Plot.Legend.GroupLabels(GIndex).CustomLabel = 0 Then CheckBox1.Checked = False Else CheckBox1.Checked = True
+        TextBox10.Text = Plot.Legend.GroupLabels(GIndex).TxT.Text
     End Sub
     Private Sub OnLineItemChecked(sender As Object, e As EventArgs)
         Dim Index As Integer = CheckedListBoxNc5.SelectedIndex : Dim Check As Boolean = CheckedListBoxNc5.GetItemChecked(Index)

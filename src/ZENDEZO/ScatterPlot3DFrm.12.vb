@@ -47,7 +47,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
             ' place when the stored text is shown.
             ChartHelpers.FillComboFromDelimited(Combo, T(Count - 1))
             SetComboC(DirectCast(Combo, RenlevoControls.ComboBoxNC))
-            With Plot.Legend.TLab(Count)
+            With Plot.Legend.TextLabels(Count)
                 ' The list's check box decides Show here. The stored flag is overwritten, not
                 ' read, and the two panels follow it.
                 If ShowIt = False Then
@@ -131,7 +131,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
         Count = _vertLabIndex(Count + 1)
 
         If Count <= Plot.Legend.NumVLab And Count > 0 Then
-            With Plot.Legend.VLab(Count)
+            With Plot.Legend.ValueLabels2(Count)
                 ' Show is only read in this handler, so the panel follows the stored flag rather
                 ' than the list check.
                 If .Show = 0 Then '1-19-06
@@ -196,7 +196,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
         Count = _intArray2(Count + 1)
 
         If Count <= Plot.Legend.NumSLab And Count > 0 Then
-            With Plot.Legend.SLab(Count)
+            With Plot.Legend.SymbolLabels(Count)
                 If ShowIt = False Then
                     .Show = 0 '1-19-06
                     GetPanel062().Enabled = False '3-18-14

@@ -179,7 +179,7 @@ Partial Public Class ScatterPlot3DFrm
             If Plot.Line(i).Active = 1 Then
                 index += 1
                 _vertLabIndex(index) = i
-                If Plot.Legend.VLab(i).Show = 0 Then
+                If Plot.Legend.ValueLabels2(i).Show = 0 Then
                     c1temp = False
                 Else
                     c1temp = True
@@ -191,12 +191,12 @@ Partial Public Class ScatterPlot3DFrm
         For i = Plot.NumLines + 1 To Plot.Legend.NumVLab
             index += 1
             _vertLabIndex(index) = i
-            If Plot.Legend.VLab(i).Show = 0 Then
+            If Plot.Legend.ValueLabels2(i).Show = 0 Then
                 c1temp = False
             Else
                 c1temp = True
             End If
-            GetCheckedListBoxNc3().Items.Add(Plot.Legend.VLab(i).RefLineLabel, c1temp)
+            GetCheckedListBoxNc3().Items.Add(Plot.Legend.ValueLabels2(i).RefLineLabel, c1temp)
         Next
         If index > 0 Then
             GetCheckedListBoxNc3().SelectedIndex = 0
@@ -224,7 +224,7 @@ Partial Public Class ScatterPlot3DFrm
 			' the group number, not the list position.
 			ctemp = StringTable.ReadString(62041) & Plot.Legend.GroupOrder(i).ToString
 			c1temp = True
-			If Plot.Legend.GLab(Plot.Legend.GroupOrder(i)).Show = 0 Then c1temp = False
+			If Plot.Legend.GroupLabels(Plot.Legend.GroupOrder(i)).Show = 0 Then c1temp = False
 			GetCheckedListBoxNc4().Items.Add(ctemp, c1temp)
 		Next i
 		GetCheckedListBoxNc4().SelectedIndex = d
@@ -259,7 +259,7 @@ Partial Public Class ScatterPlot3DFrm
 
 				' The check state comes from Legend.SLab, while inclusion is decided by
 				' ExtraSymbols.Ref.
-				If Plot.Legend.SLab(i).Show = 0 Then
+				If Plot.Legend.SymbolLabels(i).Show = 0 Then
 					f1temp = False
 				Else
 					f1temp = True

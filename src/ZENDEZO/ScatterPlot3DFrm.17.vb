@@ -295,7 +295,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 		Plot.Legend.NumSLab = Plot.ExtraSymbols.NumRefs
 		' ReDim Preserve keeps the existing labels. If NumRefs has dropped, labels above the new
 		' upper bound are lost.
-		ReDim Preserve Plot.Legend.SLab(Plot.ExtraSymbols.NumRefs)
+		ReDim Preserve Plot.Legend.SymbolLabels(Plot.ExtraSymbols.NumRefs)
 		FillRefList(NewIndex)
     End Sub
 #End Region

@@ -24,7 +24,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
             Case GetComboC().Name
                 ' The edited text goes to whichever text label is selected in the other list, not
                 ' to a fixed label.
-                Plot.Legend.TLab(ItemIndexMap(GetCheckedListBoxNc1().SelectedIndex + 1)).TxT.Text = GetComboC().Text
+                Plot.Legend.TextLabels(ItemIndexMap(GetCheckedListBoxNc1().SelectedIndex + 1)).TxT.Text = GetComboC().Text
             Case GetComboBox9().Name
                 Plot.Axis(0).Label.Text = GetComboBox9().Text
             Case GetComboBoxNc22().Name
@@ -118,7 +118,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
             Case GetCheckedListBoxNc4().Name
                 With Plot.Legend
                     ' GroupOrder maps a list row to its group label.
-                    With .GLab(.GroupOrder(e.Index + 1))
+                    With .GroupLabels(.GroupOrder(e.Index + 1))
                         ' The edit panel is enabled only while its item is shown or active.
                         If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
                             .Show = 0
@@ -136,7 +136,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
                     ' A mapped index of 0 or above the count means the row has no legend entry. It
                     ' is skipped without a redraw.
                     If i <= .NumTLab And i > 0 Then
-                        With .TLab(i)
+                        With .TextLabels(i)
                             If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
                                 .Show = 0
                                 GetPanelK().Enabled = False
@@ -154,7 +154,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
                 k = _vertLabIndex(e.Index + 1)
                 With Plot.Legend
                     If k <= .NumVLab And k > 0 Then
-                        With .VLab(k)
+                        With .ValueLabels2(k)
                             If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
                                 .Show = 0
                                 GetPanelP().Enabled = False
@@ -171,7 +171,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
                 j = _intArray2(e.Index + 1)
                 With Plot.Legend
                     If j <= .NumSLab And j > 0 Then
-                        With .SLab(j)
+                        With .SymbolLabels(j)
                             If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
                                 .Show = 0
                                 GetPanel062().Enabled = False

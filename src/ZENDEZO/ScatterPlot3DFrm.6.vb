@@ -58,22 +58,22 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 					' The group list shows groups in GroupOrder, so map the list position to the
 					' group index.
 					m = Plot.Legend.GroupOrder(GetCheckedListBoxNc4().SelectedIndex + 1)
-					Plot.Legend.GLab(m).TxT.Text = get_TextBox10().Text
+					Plot.Legend.GroupLabels(m).TxT.Text = get_TextBox10().Text
 				Case GetTextBoxNc1().Name
 					' ItemIndexMap turns the 1-based list position into the TLab index.
-					Plot.Legend.TLab(ItemIndexMap(GetCheckedListBoxNc1().SelectedIndex + 1)).CombiningText = GetTextBoxNc1().Text
+					Plot.Legend.TextLabels(ItemIndexMap(GetCheckedListBoxNc1().SelectedIndex + 1)).CombiningText = GetTextBoxNc1().Text
 
 				Case GetTextBox01().Name
-					Plot.Legend.VLab(_vertLabIndex(GetCheckedListBoxNc3().SelectedIndex + 1)).TxT.Text = GetTextBox01().Text
+					Plot.Legend.ValueLabels2(_vertLabIndex(GetCheckedListBoxNc3().SelectedIndex + 1)).TxT.Text = GetTextBox01().Text
 				Case GetTextBox02().Name
-					Plot.Legend.SLab(_intArray2(GetCheckedListBoxNc2().SelectedIndex + 1)).TxT.Text = GetTextBox02().Text
+					Plot.Legend.SymbolLabels(_intArray2(GetCheckedListBoxNc2().SelectedIndex + 1)).TxT.Text = GetTextBox02().Text
 
 				Case GetTextBoxNc2().Name
-					Plot.Legend.TLab(ItemIndexMap(GetCheckedListBoxNc1().SelectedIndex + 1)).Title.Text = GetTextBoxNc2().Text '622 modified to work with new legend structure
+					Plot.Legend.TextLabels(ItemIndexMap(GetCheckedListBoxNc1().SelectedIndex + 1)).Title.Text = GetTextBoxNc2().Text '622 modified to work with new legend structure
 				Case GetTextBoxNc3().Name 'Variance legend title
-					Plot.Legend.VLab(_vertLabIndex(GetCheckedListBoxNc3().SelectedIndex + 1)).Title.Text = GetTextBoxNc3().Text
+					Plot.Legend.ValueLabels2(_vertLabIndex(GetCheckedListBoxNc3().SelectedIndex + 1)).Title.Text = GetTextBoxNc3().Text
 				Case GetTextBoxNc4().Name 'Scale legend title
-					Plot.Legend.SLab(_intArray2(GetCheckedListBoxNc2().SelectedIndex + 1)).Title.Text = GetTextBoxNc4().Text
+					Plot.Legend.SymbolLabels(_intArray2(GetCheckedListBoxNc2().SelectedIndex + 1)).Title.Text = GetTextBoxNc4().Text
 				Case Else
 					n = Plot.Legend.GroupOrder(GetCheckedListBoxNc4().SelectedIndex + 1)
 					FillGroupList(n)

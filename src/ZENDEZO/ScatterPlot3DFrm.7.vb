@@ -109,36 +109,36 @@ Namespace ZENDEZO
                 Case GetSpinBoxNc1().Name
                     ' In this handler, entry 0 of SLab, GLab, TLab and VLab is written only by its
                     ' own spin box. Entries for a selected list item go through a map.
-                    Plot.Legend.SLab(0).SymbolSize = CInt(GetSpinBoxNc1().Value)
+                    Plot.Legend.SymbolLabels(0).SymbolSize = CInt(GetSpinBoxNc1().Value)
                 Case GetSpinBox03().Name
                     ' The list position plus one is mapped through _intArray2, so the display
                     ' order of GetCheckedListBoxNc2 need not match SLab storage order.
-                    Plot.Legend.SLab(_intArray2(GetCheckedListBoxNc2().SelectedIndex + 1)).SymbolSize = CInt(GetSpinBox03().Value)
+                    Plot.Legend.SymbolLabels(_intArray2(GetCheckedListBoxNc2().SelectedIndex + 1)).SymbolSize = CInt(GetSpinBox03().Value)
                 Case get_SpinBox4().Name
-                    Plot.Legend.GLab(0).SymbolSize = CInt(get_SpinBox4().Value)
+                    Plot.Legend.GroupLabels(0).SymbolSize = CInt(get_SpinBox4().Value)
                 Case GetSpinBoxNc2().Name
                     ' ItemIndexMap plays the same role for TLab, and _vertLabIndex for VLab.
-                    Plot.Legend.TLab(ItemIndexMap(GetCheckedListBoxNc1().SelectedIndex + 1)).VerticalSpace = CInt(GetSpinBoxNc2().Value)
+                    Plot.Legend.TextLabels(ItemIndexMap(GetCheckedListBoxNc1().SelectedIndex + 1)).VerticalSpace = CInt(GetSpinBoxNc2().Value)
                 Case GetSpinBoxNc3().Name
-                    Plot.Legend.VLab(_vertLabIndex(GetCheckedListBoxNc3().SelectedIndex + 1)).VerticalSpace = CInt(GetSpinBoxNc3().Value)
+                    Plot.Legend.ValueLabels2(_vertLabIndex(GetCheckedListBoxNc3().SelectedIndex + 1)).VerticalSpace = CInt(GetSpinBoxNc3().Value)
                 Case GetSpinBoxNc4().Name
-                    Plot.Legend.SLab(_intArray2(GetCheckedListBoxNc2().SelectedIndex + 1)).VerticalSpace = CInt(GetSpinBoxNc4().Value)
+                    Plot.Legend.SymbolLabels(_intArray2(GetCheckedListBoxNc2().SelectedIndex + 1)).VerticalSpace = CInt(GetSpinBoxNc4().Value)
                 Case GetSpinD().Name
-                    Plot.Legend.TLab(0).Width = CInt(GetSpinD().Value)
+                    Plot.Legend.TextLabels(0).Width = CInt(GetSpinD().Value)
                 Case GetSpinA().Name
-                    Plot.Legend.TLab(ItemIndexMap(GetCheckedListBoxNc1().SelectedIndex + 1)).Width = CInt(GetSpinA().Value)
+                    Plot.Legend.TextLabels(ItemIndexMap(GetCheckedListBoxNc1().SelectedIndex + 1)).Width = CInt(GetSpinA().Value)
                 Case GetSpinC().Name
-                    Plot.Legend.TLab(0).Length = CInt(GetSpinC().Value)
+                    Plot.Legend.TextLabels(0).Length = CInt(GetSpinC().Value)
                 Case GetSpinB().Name
-                    Plot.Legend.TLab(ItemIndexMap(GetCheckedListBoxNc1().SelectedIndex + 1)).Length = CInt(GetSpinB().Value)
+                    Plot.Legend.TextLabels(ItemIndexMap(GetCheckedListBoxNc1().SelectedIndex + 1)).Length = CInt(GetSpinB().Value)
                 Case GetSpinBox012().Name
-                    Plot.Legend.VLab(0).Width = CInt(GetSpinBox012().Value)
+                    Plot.Legend.ValueLabels2(0).Width = CInt(GetSpinBox012().Value)
                 Case GetSpinF().Name
-                    Plot.Legend.VLab(_vertLabIndex(GetCheckedListBoxNc3().SelectedIndex + 1)).Width = CInt(GetSpinF().Value)
+                    Plot.Legend.ValueLabels2(_vertLabIndex(GetCheckedListBoxNc3().SelectedIndex + 1)).Width = CInt(GetSpinF().Value)
                 Case GetSpinBox02().Name
-                    Plot.Legend.VLab(0).Length = CInt(GetSpinBox02().Value)
+                    Plot.Legend.ValueLabels2(0).Length = CInt(GetSpinBox02().Value)
                 Case GetSpinE().Name
-                    Plot.Legend.VLab(_vertLabIndex(GetCheckedListBoxNc3().SelectedIndex + 1)).Length = CInt(GetSpinE().Value)
+                    Plot.Legend.ValueLabels2(_vertLabIndex(GetCheckedListBoxNc3().SelectedIndex + 1)).Length = CInt(GetSpinE().Value)
                 Case GetSpinBox14().Name
                     Plot.PD.Margin(3) = CInt(GetSpinBox14().Value)
                 Case GetSpinBox13().Name

@@ -139,10 +139,10 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 				' List rows are offset by one into ItemIndexMap: row 2 reads ItemIndexMap(3). With
 				' no row selected, SelectedIndex is -1 and element 0 is read.
 				Dim Groups As Integer = ItemIndexMap(GetCheckedListBoxNc1().SelectedIndex + 1)
-				Plot.Legend.TLab(Groups).ShowSymbols = GetComboBoxNc12().SelectedIndex
+				Plot.Legend.TextLabels(Groups).ShowSymbols = GetComboBoxNc12().SelectedIndex
 			Case GetComboBoxNc2().Name
 				Dim Groups As Integer = ItemIndexMap(GetCheckedListBoxNc1().SelectedIndex + 1)
-				Plot.Legend.TLab(Groups).LabelOrder = GetComboBoxNc2().SelectedIndex
+				Plot.Legend.TextLabels(Groups).LabelOrder = GetComboBoxNc2().SelectedIndex
 			Case GetComboBoxNc4().Name
 				Plot.Legend.EntryDirection = GetComboBoxNc4().SelectedIndex
 			Case GetComboBoxNc3().Name

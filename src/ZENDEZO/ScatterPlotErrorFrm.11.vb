@@ -122,12 +122,12 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                     ' _groupIndexes(1). With no row selected, the index is -1 and element 0 is
                     ' read.
                     Dim LGrpNo As Integer = _groupIndexes(get_CheckedList1().SelectedIndex + 1)
-                    With _scatterPlot.Legend.TLab(LGrpNo)
+                    With _scatterPlot.Legend.TextLabels(LGrpNo)
                         .ShowSymbols = CType(GetComboBoxControl94(), ComboBox).SelectedIndex
                     End With
                 Case CType(GetComboBoxControl100(), Control).Name
                     Dim LGrpNo As Integer = _groupIndexes(get_CheckedList1().SelectedIndex + 1)
-                    With _scatterPlot.Legend.TLab(LGrpNo)
+                    With _scatterPlot.Legend.TextLabels(LGrpNo)
                         .LabelOrder = CType(GetComboBoxControl100(), ComboBox).SelectedIndex
                     End With
                 Case CType(get_ComboBox1(), Control).Name

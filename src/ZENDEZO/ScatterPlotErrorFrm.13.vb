@@ -107,7 +107,7 @@ Partial Public Class ScatterPlotErrorFrm
         ' differ from the storage order. Row 0 reads GroupOrder(1).
         Dim Line As Integer = _scatterPlot.Legend.GroupOrder(CheckedList4.SelectedIndex + 1)
         NowOn = CheckedList4.GetItemChecked(CheckedList4.SelectedIndex)
-        With _scatterPlot.Legend.GLab(Line)
+        With _scatterPlot.Legend.GroupLabels(Line)
             ' The checkbox state is written into Show before the fields are loaded, so the list's
             ' check mark decides visibility.
             If NowOn = False Then
@@ -208,7 +208,7 @@ Partial Public Class ScatterPlotErrorFrm
             ' GrpText is 0-based while groups start at 1, so group 3 reads GrpText(2).
             ChartHelpers.FillComboFromDelimited(GetComboBox4, GrpText(LegGrp - 1))
             Grp = LegGrp
-            With _scatterPlot.Legend.TLab(Grp)
+            With _scatterPlot.Legend.TextLabels(Grp)
                 If NowOn = False Then
                     .Show = 0
                     GetPanel16.Enabled = False
@@ -254,7 +254,7 @@ Partial Public Class ScatterPlotErrorFrm
         ' VLab must be within 1..NumVLab; outside that range the controls keep their previous
         ' values.
         If VLab <= _scatterPlot.Legend.NumVLab And VLab > 0 Then
-            With _scatterPlot.Legend.VLab(VLab)
+            With _scatterPlot.Legend.ValueLabels2(VLab)
                 ' The panel follows the stored Show flag, not the check state read above.
                 If .Show = 0 Then
                     GetPanelNcSlot3.Enabled = False

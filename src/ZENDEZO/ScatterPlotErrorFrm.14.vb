@@ -23,7 +23,7 @@ Partial NotInheritable Class ScatterPlotErrorFrm
       ' outside 1..NumSLab are skipped and no control changes.
       If LabGroup <= _scatterPlot.Legend.NumSLab And LabGroup > 0 Then
 
-         With _scatterPlot.Legend.SLab(LabGroup)
+         With _scatterPlot.Legend.SymbolLabels(LabGroup)
 
             If B = False Then
 

@@ -55,40 +55,40 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 				' Slot 0 of GLab, TLab, VLab and SLab is the target of codes 18/19, 22/24, 26/28
 				' and 30/32. The neighbouring cases address an entry picked in a CheckedList, from
 				' slot 1 up.
-				_scatterPlot.Legend.GLab(0).TxT = _textLineSettings.Clone()
+				_scatterPlot.Legend.GroupLabels(0).TxT = _textLineSettings.Clone()
 			Case 20, 21
 				' CheckedList positions start at 0, while selected entries start at slot 1, hence
 				' the +1 before the lookup. For example, position 2 reads GroupOrder(3). With no
 				' selection, SelectedIndex is -1, so GroupOrder(0) is read.
 				iGrp = _scatterPlot.Legend.GroupOrder(CheckedList4.SelectedIndex + 1)
-				_scatterPlot.Legend.GLab(iGrp).TxT = _textLineSettings.Clone()
+				_scatterPlot.Legend.GroupLabels(iGrp).TxT = _textLineSettings.Clone()
 			Case 22, 24
-				_scatterPlot.Legend.TLab(0).TxT = _textLineSettings.Clone()
+				_scatterPlot.Legend.TextLabels(0).TxT = _textLineSettings.Clone()
 			Case 23, 25
 				' Same +1 shift as above, with _groupIndexes translating the list position into
 				' the TLab slot.
-				_scatterPlot.Legend.TLab(_groupIndexes(CheckedList1.SelectedIndex + 1)).TxT = _textLineSettings.Clone()
+				_scatterPlot.Legend.TextLabels(_groupIndexes(CheckedList1.SelectedIndex + 1)).TxT = _textLineSettings.Clone()
 			Case 26, 28
-				_scatterPlot.Legend.VLab(0).TxT = _textLineSettings.Clone()
+				_scatterPlot.Legend.ValueLabels2(0).TxT = _textLineSettings.Clone()
 			Case 27, 29
-				_scatterPlot.Legend.VLab(_vLabIndexes(CheckedList3.SelectedIndex + 1)).TxT = _textLineSettings.Clone()
+				_scatterPlot.Legend.ValueLabels2(_vLabIndexes(CheckedList3.SelectedIndex + 1)).TxT = _textLineSettings.Clone()
 			Case 30, 32
-				_scatterPlot.Legend.SLab(0).TxT = _textLineSettings.Clone()
+				_scatterPlot.Legend.SymbolLabels(0).TxT = _textLineSettings.Clone()
 			Case 31, 33
 				' Here the list position plus one is used as the SLab slot directly. With no
 				' selection this gives slot 0, the slot written by codes 30 and 32.
-				_scatterPlot.Legend.SLab(CheckedList2.SelectedIndex + 1).TxT = _textLineSettings.Clone()
+				_scatterPlot.Legend.SymbolLabels(CheckedList2.SelectedIndex + 1).TxT = _textLineSettings.Clone()
 			Case 34
 				_scatterPlot.Legend.Label2 = _textLineSettings.Clone()
 			Case 35, 36
 				iGrp2 = _scatterPlot.Legend.GroupOrder(CheckedList4.SelectedIndex + 1)
-				_scatterPlot.Legend.GLab(iGrp2).Title = _textLineSettings.Clone()
+				_scatterPlot.Legend.GroupLabels(iGrp2).Title = _textLineSettings.Clone()
 			Case 37, 38
-				_scatterPlot.Legend.TLab(_groupIndexes(CheckedList1.SelectedIndex + 1)).Title = _textLineSettings.Clone()
+				_scatterPlot.Legend.TextLabels(_groupIndexes(CheckedList1.SelectedIndex + 1)).Title = _textLineSettings.Clone()
 			Case 39, 40
-				_scatterPlot.Legend.VLab(_vLabIndexes(CheckedList3.SelectedIndex + 1)).Title = _textLineSettings.Clone()
+				_scatterPlot.Legend.ValueLabels2(_vLabIndexes(CheckedList3.SelectedIndex + 1)).Title = _textLineSettings.Clone()
 			Case 41, 42
-				_scatterPlot.Legend.SLab(_sLabIndexes(CheckedList2.SelectedIndex + 1)).Title = _textLineSettings.Clone()
+				_scatterPlot.Legend.SymbolLabels(_sLabIndexes(CheckedList2.SelectedIndex + 1)).Title = _textLineSettings.Clone()
 			Case 43
 				_scatterPlot.Legend.Fill = _fillSettings.Clone()
 			Case 44

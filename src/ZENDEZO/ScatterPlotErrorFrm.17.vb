@@ -183,7 +183,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 				j = j + 1
 				_vLabIndexes(j) = i
 
-				If _scatterPlot.Legend.VLab(i).Show = 0 Then
+				If _scatterPlot.Legend.ValueLabels2(i).Show = 0 Then
 					bValue = False
 				Else
 					bValue = True
@@ -200,13 +200,13 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 			j = j + 1
 			_vLabIndexes(j) = i
 
-			If _scatterPlot.Legend.VLab(i).Show = 0 Then
+			If _scatterPlot.Legend.ValueLabels2(i).Show = 0 Then
 				bValue = False
 			Else
 				bValue = True
 			End If
 
-			b = CheckedList3.Items.Add(_scatterPlot.Legend.VLab(i).RefLineLabel, bValue)
+			b = CheckedList3.Items.Add(_scatterPlot.Legend.ValueLabels2(i).RefLineLabel, bValue)
 
 		Next i
 
@@ -256,7 +256,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 			st = Reporting.StringTable.ReadString(62041) + _scatterPlot.Legend.GroupOrder(i).ToString
 
 			bValue = True
-			If _scatterPlot.Legend.GLab(_scatterPlot.Legend.GroupOrder(i)).Show = 0 Then
+			If _scatterPlot.Legend.GroupLabels(_scatterPlot.Legend.GroupOrder(i)).Show = 0 Then
 				bValue = False
 			End If
 			Me.CheckedList4.Items.Add(st, bValue)
@@ -305,7 +305,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 
 				' Whether an item is listed depends on Ref(i).Active, but its check state comes
 				' from Legend.SLab(i).Show.
-				If _scatterPlot.Legend.SLab(i).Show = 0 Then
+				If _scatterPlot.Legend.SymbolLabels(i).Show = 0 Then
 					bValue = False
 				Else
 					bValue = True

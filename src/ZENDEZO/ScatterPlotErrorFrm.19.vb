@@ -22,7 +22,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
         If _scatterPlot.RegLine.Active <> 0 Then
             j = j + 1
             _groupIndexes(j) = 1
-            If _scatterPlot.Legend.TLab(_groupIndexes(j)).Show = 0 Then
+            If _scatterPlot.Legend.TextLabels(_groupIndexes(j)).Show = 0 Then
                 show_it = False
             Else
                 show_it = True
@@ -33,7 +33,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
         If _scatterPlot.ResidLine.Active <> 0 Then
             j = j + 1
             _groupIndexes(j) = 2
-            If _scatterPlot.Legend.TLab(_groupIndexes(j)).Show = 0 Then
+            If _scatterPlot.Legend.TextLabels(_groupIndexes(j)).Show = 0 Then
                 show_it = False
             Else
                 show_it = True
@@ -44,7 +44,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
         If _scatterPlot.CLInd.Active <> 0 Then
             j = j + 1
             _groupIndexes(j) = 3
-            If _scatterPlot.Legend.TLab(_groupIndexes(j)).Show = 0 Then
+            If _scatterPlot.Legend.TextLabels(_groupIndexes(j)).Show = 0 Then
                 show_it = False
             Else
                 show_it = True
@@ -55,7 +55,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
         If _scatterPlot.CLMean.Active <> 0 Then
             j = j + 1
             _groupIndexes(j) = 4
-            If _scatterPlot.Legend.TLab(_groupIndexes(j)).Show = 0 Then
+            If _scatterPlot.Legend.TextLabels(_groupIndexes(j)).Show = 0 Then
                 show_it = False
             Else
                 show_it = True
@@ -66,7 +66,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
         If _scatterPlot.Poly.Active <> 0 Then
             j = j + 1
             _groupIndexes(j) = 5
-            If _scatterPlot.Legend.TLab(_groupIndexes(j)).Show = 0 Then
+            If _scatterPlot.Legend.TextLabels(_groupIndexes(j)).Show = 0 Then
                 show_it = False
             Else
                 show_it = True
@@ -77,7 +77,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
         If _scatterPlot.Loess.Active <> 0 Then
             j = j + 1
             _groupIndexes(j) = 6
-            If _scatterPlot.Legend.TLab(_groupIndexes(j)).Show = 0 Then
+            If _scatterPlot.Legend.TextLabels(_groupIndexes(j)).Show = 0 Then
                 show_it = False
             Else
                 show_it = True
@@ -88,7 +88,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
         If _scatterPlot.MedSmooth.Active <> 0 Then
             j = j + 1
             _groupIndexes(j) = 7
-            If _scatterPlot.Legend.TLab(_groupIndexes(j)).Show = 0 Then
+            If _scatterPlot.Legend.TextLabels(_groupIndexes(j)).Show = 0 Then
                 show_it = False
             Else
                 show_it = True
@@ -99,7 +99,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
         If _scatterPlot.Spline.Active <> 0 Then
             j = j + 1
             _groupIndexes(j) = 8
-            If _scatterPlot.Legend.TLab(_groupIndexes(j)).Show = 0 Then
+            If _scatterPlot.Legend.TextLabels(_groupIndexes(j)).Show = 0 Then
                 show_it = False
             Else
                 show_it = True
@@ -110,7 +110,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
         If _scatterPlot.ConnLine.Active <> 0 Then
             j = j + 1
             _groupIndexes(j) = 9
-            If _scatterPlot.Legend.TLab(_groupIndexes(j)).Show = 0 Then
+            If _scatterPlot.Legend.TextLabels(_groupIndexes(j)).Show = 0 Then
                 show_it = False
             Else
                 show_it = True
@@ -121,7 +121,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
         If _scatterPlot.MeanLineVert.Active <> 0 Then
             j = j + 1
             _groupIndexes(j) = 10
-            If _scatterPlot.Legend.TLab(_groupIndexes(j)).Show = 0 Then
+            If _scatterPlot.Legend.TextLabels(_groupIndexes(j)).Show = 0 Then
                 show_it = False
             Else
                 show_it = True
@@ -132,7 +132,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
         If _scatterPlot.MeanLineHort.Active <> 0 Then
             j = j + 1
             _groupIndexes(j) = 11
-            If _scatterPlot.Legend.TLab(_groupIndexes(j)).Show = 0 Then
+            If _scatterPlot.Legend.TextLabels(_groupIndexes(j)).Show = 0 Then
                 show_it = False
             Else
                 show_it = True
@@ -143,7 +143,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
         If _scatterPlot.LinRegXY.Active <> 0 Then
             j = j + 1
             _groupIndexes(j) = 12
-            If _scatterPlot.Legend.TLab(_groupIndexes(j)).Show = 0 Then
+            If _scatterPlot.Legend.TextLabels(_groupIndexes(j)).Show = 0 Then
                 show_it = False
             Else
                 show_it = True
@@ -154,7 +154,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
         If _scatterPlot.OrthReg.Active <> 0 Then
             j = j + 1
             _groupIndexes(j) = 13
-            If _scatterPlot.Legend.TLab(_groupIndexes(j)).Show = 0 Then
+            If _scatterPlot.Legend.TextLabels(_groupIndexes(j)).Show = 0 Then
                 show_it = False
             Else
                 show_it = True
@@ -165,7 +165,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
         If _scatterPlot.ConBand.Active <> 0 Then
             j = j + 1
             _groupIndexes(j) = 14
-            If _scatterPlot.Legend.TLab(_groupIndexes(j)).Show = 0 Then
+            If _scatterPlot.Legend.TextLabels(_groupIndexes(j)).Show = 0 Then
                 show_it = False
             Else
                 show_it = True
@@ -176,7 +176,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
         If _scatterPlot.ProbEllipse.Active <> 0 Then
             j = j + 1
             _groupIndexes(j) = 15
-            If _scatterPlot.Legend.TLab(_groupIndexes(j)).Show = 0 Then
+            If _scatterPlot.Legend.TextLabels(_groupIndexes(j)).Show = 0 Then
                 show_it = False
             Else
                 show_it = True
@@ -187,7 +187,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
         If _scatterPlot.RobRegM.Active <> 0 Then
             j = j + 1
             _groupIndexes(j) = 16
-            If _scatterPlot.Legend.TLab(_groupIndexes(j)).Show = 0 Then
+            If _scatterPlot.Legend.TextLabels(_groupIndexes(j)).Show = 0 Then
                 show_it = False
             Else
                 show_it = True
@@ -198,7 +198,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
         If _scatterPlot.RobRegQ.Active <> 0 Then
             j = j + 1
             _groupIndexes(j) = 17
-            If _scatterPlot.Legend.TLab(_groupIndexes(j)).Show = 0 Then
+            If _scatterPlot.Legend.TextLabels(_groupIndexes(j)).Show = 0 Then
                 show_it = False
             Else
                 show_it = True
@@ -245,7 +245,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
         ' The symbol label count is kept equal to the number of extra symbols. ReDim Preserve
         ' keeps existing labels and gives indices 0 to NumRefs.
         _scatterPlot.Legend.NumSLab = _scatterPlot.ExtraSymbols.NumRefs
-        ReDim Preserve _scatterPlot.Legend.SLab(_scatterPlot.ExtraSymbols.NumRefs)
+        ReDim Preserve _scatterPlot.Legend.SymbolLabels(_scatterPlot.ExtraSymbols.NumRefs)
         PopulateExtraSymbolList(selected)
     End Sub
 
@@ -292,18 +292,18 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
         Dim vlab_old(nvlabelold) As LegendStructures.LegendGroupType
         X = 0
         For k = X To _scatterPlot.Legend.NumVLab
-            vlab_old(k) = CType(_scatterPlot.Legend.VLab(k).Clone(), LegendStructures.LegendGroupType)
+            vlab_old(k) = CType(_scatterPlot.Legend.ValueLabels2(k).Clone(), LegendStructures.LegendGroupType)
         Next k
 
         ' Example: NumLines = 3 and NumExtraLines = 2 give NumVLab = 5, with extra lines in slots
         ' 4 and 5.
         _scatterPlot.Legend.NumVLab = _scatterPlot.NumLines + _scatterPlot.NumExtraLines
-        ReDim _scatterPlot.Legend.VLab(_scatterPlot.Legend.NumVLab)
+        ReDim _scatterPlot.Legend.ValueLabels2(_scatterPlot.Legend.NumVLab)
         X = 0
         ' The fixed line slots are copied by position. This requires the old NumVLab to be at
         ' least NumLines.
         For k = X To _scatterPlot.NumLines
-            _scatterPlot.Legend.VLab(k) = CType(vlab_old(k).Clone(), LegendStructures.LegendGroupType)
+            _scatterPlot.Legend.ValueLabels2(k) = CType(vlab_old(k).Clone(), LegendStructures.LegendGroupType)
         Next k
         i = _scatterPlot.NumLines
         For k = 1 To _scatterPlot.NumExtraLines
@@ -321,11 +321,11 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
             Next j
             i = i + 1
             If overwriteit > 0 Then
-                _scatterPlot.Legend.VLab(i) = CType(vlab_old(overwriteit).Clone(), LegendStructures.LegendGroupType)
+                _scatterPlot.Legend.ValueLabels2(i) = CType(vlab_old(overwriteit).Clone(), LegendStructures.LegendGroupType)
             Else
                 ' A new label starts hidden with default layout. RefLineLabel stores the label so
                 ' a later rebuild can match it again.
-                With _scatterPlot.Legend.VLab(i)
+                With _scatterPlot.Legend.ValueLabels2(i)
                     .TxT.SetLabel(1, olabel)
                     .TxT.ShowLabel(1)
                     .Title.SetLabel(1, StringTable.ReadString(50523))

@@ -35,7 +35,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                     ' The list row is shifted by one before the lookup: row 2 reads
                     ' _groupIndexes(3). With no row selected, SelectedIndex is -1, which reads
                     ' _groupIndexes(0).
-                    _scatterPlot.Legend.TLab(_groupIndexes(get_CheckedList1().SelectedIndex + 1)).TxT.Text = GetComboBox4().Text
+                    _scatterPlot.Legend.TextLabels(_groupIndexes(get_CheckedList1().SelectedIndex + 1)).TxT.Text = GetComboBox4().Text
             Case (get_ComboBox012().Name)
                     _scatterPlot.Axis(0).Label.Text = get_ComboBox012().Text
             Case GetComboBoxNc2().Name

@@ -36,10 +36,10 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                 With _scatterPlot.Legend
                     Select Case e.NewValue
                         Case CheckState.Unchecked
-                            .GLab(.GroupOrder(e.Index + 1)).Show = 0
+                            .GroupLabels(.GroupOrder(e.Index + 1)).Show = 0
                             GetPanel17().Enabled = False
                         Case Else
-                            .GLab(.GroupOrder(e.Index + 1)).Show = 1
+                            .GroupLabels(.GroupOrder(e.Index + 1)).Show = 1
                             GetPanel17().Enabled = True
                     End Select
                 End With
@@ -54,11 +54,11 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                 With _scatterPlot.Legend
                     Select Case e.NewValue
                         Case CheckState.Unchecked
-                            .TLab(TLabel).Show = 0
+                            .TextLabels(TLabel).Show = 0
                             GetPanel16().Enabled = False
                             get_Panel7().Enabled = False
                         Case Else
-                            .TLab(TLabel).Show = 1
+                            .TextLabels(TLabel).Show = 1
                             ' TLab entry 2 always enables its option panels when ticked. Any other
                             ' entry enables them only when CombineGroups is 0.
                             If TLabel = 2 Then
@@ -79,10 +79,10 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                 With _scatterPlot.Legend
                     Select Case e.NewValue
                         Case CheckState.Unchecked
-                            .VLab(VLabel).Show = 0
+                            .ValueLabels2(VLabel).Show = 0
                             GetPanelNcSlot3().Enabled = False
                         Case Else
-                            .VLab(VLabel).Show = 1
+                            .ValueLabels2(VLabel).Show = 1
                             GetPanelNcSlot3().Enabled = True
                     End Select
                 End With
@@ -96,10 +96,10 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                     With _scatterPlot.Legend
                         Select Case e.NewValue
                             Case CheckState.Unchecked
-                                .SLab(SLabel).Show = 0
+                                .SymbolLabels(SLabel).Show = 0
                                 GetPanelNcSlot11().Enabled = False
                             Case Else
-                                .SLab(SLabel).Show = 1
+                                .SymbolLabels(SLabel).Show = 1
                                 GetPanelNcSlot11().Enabled = True
                         End Select
                     End With
@@ -204,22 +204,22 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                 _scatterPlot.ExtraSymbols.Ref(n).LocationY = TextBox8().Text
             Case TextBox10().Name
                 m = _scatterPlot.Legend.GroupOrder(get_CheckedList4().SelectedIndex + 1)
-                _scatterPlot.Legend.GLab(m).TxT.Text = TextBox10().Text
+                _scatterPlot.Legend.GroupLabels(m).TxT.Text = TextBox10().Text
             Case GetTextBoxControl102().Name
-                _scatterPlot.Legend.TLab(_groupIndexes(get_CheckedList1().SelectedIndex + 1)).CombiningText = GetTextBoxControl102().Text
+                _scatterPlot.Legend.TextLabels(_groupIndexes(get_CheckedList1().SelectedIndex + 1)).CombiningText = GetTextBoxControl102().Text
             Case GetTextBoxNcSlot1().Name
-                _scatterPlot.Legend.VLab(_vLabIndexes(get_CheckedList3().SelectedIndex + 1)).TxT.Text = GetTextBoxNcSlot1().Text
+                _scatterPlot.Legend.ValueLabels2(_vLabIndexes(get_CheckedList3().SelectedIndex + 1)).TxT.Text = GetTextBoxNcSlot1().Text
             Case GetTextBoxNcSlot2().Name
-                _scatterPlot.Legend.SLab(_sLabIndexes(get_CheckedList2().SelectedIndex + 1)).TxT.Text = GetTextBoxNcSlot2().Text
+                _scatterPlot.Legend.SymbolLabels(_sLabIndexes(get_CheckedList2().SelectedIndex + 1)).TxT.Text = GetTextBoxNcSlot2().Text
             Case get_TextBox1().Name
                 l = _scatterPlot.Legend.GroupOrder(get_CheckedList4().SelectedIndex + 1)
-                _scatterPlot.Legend.GLab(l).Title.Text = get_TextBox1().Text
+                _scatterPlot.Legend.GroupLabels(l).Title.Text = get_TextBox1().Text
             Case get_TextBox2().Name
-                _scatterPlot.Legend.TLab(_groupIndexes(get_CheckedList1().SelectedIndex + 1)).Title.Text = get_TextBox2().Text
+                _scatterPlot.Legend.TextLabels(_groupIndexes(get_CheckedList1().SelectedIndex + 1)).Title.Text = get_TextBox2().Text
             Case get_TextBox3().Name
-                _scatterPlot.Legend.VLab(_vLabIndexes(get_CheckedList3().SelectedIndex + 1)).Title.Text = get_TextBox3().Text
+                _scatterPlot.Legend.ValueLabels2(_vLabIndexes(get_CheckedList3().SelectedIndex + 1)).Title.Text = get_TextBox3().Text
             Case get_TextBox01().Name
-                _scatterPlot.Legend.SLab(_sLabIndexes(get_CheckedList2().SelectedIndex + 1)).Title.Text = get_TextBox01().Text
+                _scatterPlot.Legend.SymbolLabels(_sLabIndexes(get_CheckedList2().SelectedIndex + 1)).Title.Text = get_TextBox01().Text
             ' Any other text box saves nothing. It only rebuilds the group list for the group
             ' selected in CheckedList4.
             Case Else

@@ -123,43 +123,43 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                 Case GetSpinBoxControl88().Name
                     ' Entry 0 has its own spin box. Selected entries are reached through
                     ' _sLabIndexes by list position plus one.
-                    _scatterPlot.Legend.SLab(0).SymbolSize = CInt(GetSpinBoxControl88().Value)
+                    _scatterPlot.Legend.SymbolLabels(0).SymbolSize = CInt(GetSpinBoxControl88().Value)
                 Case GetSpinBoxControl70().Name
-                    _scatterPlot.Legend.SLab(_sLabIndexes(get_CheckedList2().SelectedIndex + 1)).SymbolSize = CInt(GetSpinBoxControl70().Value)
+                    _scatterPlot.Legend.SymbolLabels(_sLabIndexes(get_CheckedList2().SelectedIndex + 1)).SymbolSize = CInt(GetSpinBoxControl70().Value)
                 Case GetSpinBox1().Name
-                    _scatterPlot.Legend.GLab(0).SymbolSize = CInt(GetSpinBox1().Value)
+                    _scatterPlot.Legend.GroupLabels(0).SymbolSize = CInt(GetSpinBox1().Value)
                 Case GetSpinBoxThree().Name
                     ' The list position maps to a group through GroupOrder, so the edited GLab
                     ' follows the legend order, not the list order.
                     Temp1 = _scatterPlot.Legend.GroupOrder(get_CheckedList4().SelectedIndex + 1)
-                    _scatterPlot.Legend.GLab(Temp1).SymbolSize = CInt(GetSpinBoxThree().Value)
+                    _scatterPlot.Legend.GroupLabels(Temp1).SymbolSize = CInt(GetSpinBoxThree().Value)
                 Case get_SpinBox1().Name
                     Temp2 = _scatterPlot.Legend.GroupOrder(get_CheckedList4().SelectedIndex + 1)
-                    _scatterPlot.Legend.GLab(Temp2).VerticalSpace = CInt(get_SpinBox1().Value)
+                    _scatterPlot.Legend.GroupLabels(Temp2).VerticalSpace = CInt(get_SpinBox1().Value)
                 Case get_SpinBox2().Name
                     ' TLab entries are looked up through _groupIndexes, and VLab and SLab through
                     ' their own index maps. Each map is read at position plus one.
-                    _scatterPlot.Legend.TLab(_groupIndexes(get_CheckedList1().SelectedIndex + 1)).VerticalSpace = CInt(get_SpinBox2().Value)
+                    _scatterPlot.Legend.TextLabels(_groupIndexes(get_CheckedList1().SelectedIndex + 1)).VerticalSpace = CInt(get_SpinBox2().Value)
                 Case get_SpinBox3().Name
-                    _scatterPlot.Legend.VLab(_vLabIndexes(get_CheckedList3().SelectedIndex + 1)).VerticalSpace = CInt(get_SpinBox3().Value)
+                    _scatterPlot.Legend.ValueLabels2(_vLabIndexes(get_CheckedList3().SelectedIndex + 1)).VerticalSpace = CInt(get_SpinBox3().Value)
                 Case get_SpinBox4().Name
-                    _scatterPlot.Legend.SLab(_sLabIndexes(get_CheckedList2().SelectedIndex + 1)).VerticalSpace = CInt(get_SpinBox4().Value)
+                    _scatterPlot.Legend.SymbolLabels(_sLabIndexes(get_CheckedList2().SelectedIndex + 1)).VerticalSpace = CInt(get_SpinBox4().Value)
                 Case GetSpinBox5().Name
-                    _scatterPlot.Legend.TLab(0).Width = CInt(GetSpinBox5().Value)
+                    _scatterPlot.Legend.TextLabels(0).Width = CInt(GetSpinBox5().Value)
                 Case GetSpinBox2().Name
-                    _scatterPlot.Legend.TLab(_groupIndexes(get_CheckedList1().SelectedIndex + 1)).Width = CInt(GetSpinBox2().Value)
+                    _scatterPlot.Legend.TextLabels(_groupIndexes(get_CheckedList1().SelectedIndex + 1)).Width = CInt(GetSpinBox2().Value)
                 Case GetSpinBox4().Name
-                    _scatterPlot.Legend.TLab(0).Length = CInt(GetSpinBox4().Value)
+                    _scatterPlot.Legend.TextLabels(0).Length = CInt(GetSpinBox4().Value)
                 Case GetSpinBox3().Name
-                    _scatterPlot.Legend.TLab(_groupIndexes(get_CheckedList1().SelectedIndex + 1)).Length = CInt(GetSpinBox3().Value)
+                    _scatterPlot.Legend.TextLabels(_groupIndexes(get_CheckedList1().SelectedIndex + 1)).Length = CInt(GetSpinBox3().Value)
                 Case GetSpinBoxNcSlot3().Name
-                    _scatterPlot.Legend.VLab(0).Width = CInt(GetSpinBoxNcSlot3().Value)
+                    _scatterPlot.Legend.ValueLabels2(0).Width = CInt(GetSpinBoxNcSlot3().Value)
                 Case GetSpinBoxNcSlot2().Name
-                    _scatterPlot.Legend.VLab(_vLabIndexes(get_CheckedList3().SelectedIndex + 1)).Width = CInt(GetSpinBoxNcSlot2().Value)
+                    _scatterPlot.Legend.ValueLabels2(_vLabIndexes(get_CheckedList3().SelectedIndex + 1)).Width = CInt(GetSpinBoxNcSlot2().Value)
                 Case GetSpinBoxNcSlot4().Name
-                    _scatterPlot.Legend.VLab(0).Length = CInt(GetSpinBoxNcSlot4().Value)
+                    _scatterPlot.Legend.ValueLabels2(0).Length = CInt(GetSpinBoxNcSlot4().Value)
                 Case GetSpinBoxNcSlot1().Name
-                    _scatterPlot.Legend.VLab(_vLabIndexes(get_CheckedList3().SelectedIndex + 1)).Length = CInt(GetSpinBoxNcSlot1().Value)
+                    _scatterPlot.Legend.ValueLabels2(_vLabIndexes(get_CheckedList3().SelectedIndex + 1)).Length = CInt(GetSpinBoxNcSlot1().Value)
                 Case GetSpinBoxNc1().Name
                     ' Margin slots do not follow control numbering: Nc7 sets 0, Nc5 sets 1, Nc1
                     ' sets 2 and Nc3 sets 3. Keep this mapping when moving controls.

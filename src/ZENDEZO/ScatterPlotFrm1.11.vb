@@ -15,7 +15,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
         ' The checked state is written back into the settings as Show, stored as 0 or 1, not just
         ' shown.
         bShow = GroupVariableListBox.GetItemChecked(GroupVariableListBox.SelectedIndex)
-        With _scatterPlot.Legend.GLab(theNo)
+        With _scatterPlot.Legend.GroupLabels(theNo)
 
             If bShow = False Then
                 .Show = 0       'Don't display it
@@ -154,7 +154,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
         ' TLab numbers start at 1 and Label at 0, so theNo 2 gives "&L variable". The combo is
         ' filled first so that setting its Text further down shows the stored text over the list.
         ChartHelpers.FillComboFromDelimited(ComboBox37, Label(theNo - 1))
-        With _scatterPlot.Legend.TLab(theNo)
+        With _scatterPlot.Legend.TextLabels(theNo)
             If bShow = False Then
                 .Show = 0       'Don't display it
                 Panel50.Enabled = False
@@ -246,7 +246,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
         ' NumVLab change nothing.
         theNo = _vLabIndexes(theNo + 1)
         If theNo <= _scatterPlot.Legend.NumVLab And theNo > 0 Then
-            With _scatterPlot.Legend.VLab(theNo)
+            With _scatterPlot.Legend.ValueLabels2(theNo)
                 ' The panel follows the stored Show value.
                 If .Show = 0 Then
 
@@ -313,7 +313,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
         ' Same mapping for S labels, bounded by NumSLab.
         theNo = _sLabIndexes(theNo + 1)
         If theNo <= _scatterPlot.Legend.NumSLab And theNo > 0 Then
-            With _scatterPlot.Legend.SLab(theNo)
+            With _scatterPlot.Legend.SymbolLabels(theNo)
                 If bShow = False Then
                     .Show = 0
                     PanelNC70.Enabled = False

@@ -129,7 +129,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
             If _scatterPlot.Line(A).Active = 1 Then
                 curY += 1
                 _vLabIndexes(curY) = A
-                If _scatterPlot.Legend.VLab(A).Show = False Then
+                If _scatterPlot.Legend.ValueLabels2(A).Show = False Then
                     Activ = False
                 Else
                     Activ = True
@@ -140,12 +140,12 @@ Partial Public NotInheritable Class ScatterPlotFrm1
         For A = _scatterPlot.NumLines + 1 To _scatterPlot.Legend.NumVLab
             curY += 1
             _vLabIndexes(curY) = A
-            If _scatterPlot.Legend.VLab(A).Show = False Then
+            If _scatterPlot.Legend.ValueLabels2(A).Show = False Then
                 Activ = False
             Else
                 Activ = True
             End If
-            YVariableListBox.Items.Add(_scatterPlot.Legend.VLab(A).RefLineLabel, Activ)
+            YVariableListBox.Items.Add(_scatterPlot.Legend.ValueLabels2(A).RefLineLabel, Activ)
         Next A
         ' The first item is selected whenever anything was listed. An empty list keeps no
         ' selection.
@@ -182,7 +182,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
         For A = 1 To _scatterPlot.Legend.NumGLab
             TempStr = StringTable.ReadString(62041) & _scatterPlot.Legend.GroupOrder(A).ToString
             Dim Activ As Boolean = True
-            If _scatterPlot.Legend.GLab(_scatterPlot.Legend.GroupOrder(A)).Show = False Then
+            If _scatterPlot.Legend.GroupLabels(_scatterPlot.Legend.GroupOrder(A)).Show = False Then
                 Activ = False
             End If
             GroupVariableListBox.Items.Add(TempStr, Activ)
@@ -225,7 +225,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
             If _scatterPlot.ExtraSymbols.Ref(A).Active Then
                 curY = curY + 1
                 _sLabIndexes(curY) = A
-                If _scatterPlot.Legend.SLab(A).Show Then
+                If _scatterPlot.Legend.SymbolLabels(A).Show Then
                     Activ = True
                 Else
                     Activ = False

@@ -29,7 +29,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 			' list item i-1 is code _groupIndexes(i). The blocks must run in this order for
 			' positions and codes to line up.
 			_groupIndexes(tModeI) = 1
-			If _scatterPlot.Legend.TLab(_groupIndexes(tModeI)).Show = 0 Then
+			If _scatterPlot.Legend.TextLabels(_groupIndexes(tModeI)).Show = 0 Then
 				temp = False
 			Else
 				temp = True
@@ -41,7 +41,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 		If _scatterPlot.ResidLine.Active <> 0 Then
 			tModeI = tModeI + 1
 			_groupIndexes(tModeI) = 2
-			If _scatterPlot.Legend.TLab(_groupIndexes(tModeI)).Show = 0 Then
+			If _scatterPlot.Legend.TextLabels(_groupIndexes(tModeI)).Show = 0 Then
 				temp = False
 			Else
 				temp = True
@@ -53,7 +53,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 		If _scatterPlot.CLInd.Active <> 0 Then
 			tModeI = tModeI + 1
 			_groupIndexes(tModeI) = 3
-			If _scatterPlot.Legend.TLab(_groupIndexes(tModeI)).Show = 0 Then
+			If _scatterPlot.Legend.TextLabels(_groupIndexes(tModeI)).Show = 0 Then
 				temp = False
 			Else
 				temp = True
@@ -65,7 +65,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 		If _scatterPlot.CLMean.Active <> 0 Then
 			tModeI = tModeI + 1
 			_groupIndexes(tModeI) = 4
-			If _scatterPlot.Legend.TLab(_groupIndexes(tModeI)).Show = 0 Then
+			If _scatterPlot.Legend.TextLabels(_groupIndexes(tModeI)).Show = 0 Then
 				temp = False
 			Else
 				temp = True
@@ -77,7 +77,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 		If _scatterPlot.Poly.Active <> 0 Then
 			tModeI = tModeI + 1
 			_groupIndexes(tModeI) = 5
-			If _scatterPlot.Legend.TLab(_groupIndexes(tModeI)).Show = 0 Then
+			If _scatterPlot.Legend.TextLabels(_groupIndexes(tModeI)).Show = 0 Then
 				temp = False
 			Else
 				temp = True
@@ -89,7 +89,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 		If _scatterPlot.Loess.Active <> 0 Then
 			tModeI = tModeI + 1
 			_groupIndexes(tModeI) = 6
-			If _scatterPlot.Legend.TLab(_groupIndexes(tModeI)).Show = 0 Then
+			If _scatterPlot.Legend.TextLabels(_groupIndexes(tModeI)).Show = 0 Then
 				temp = False
 			Else
 				temp = True
@@ -101,7 +101,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 		If _scatterPlot.MedSmooth.Active <> 0 Then
 			tModeI = tModeI + 1
 			_groupIndexes(tModeI) = 7
-			If _scatterPlot.Legend.TLab(_groupIndexes(tModeI)).Show = 0 Then
+			If _scatterPlot.Legend.TextLabels(_groupIndexes(tModeI)).Show = 0 Then
 				temp = False
 			Else
 				temp = True
@@ -114,7 +114,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 		If _scatterPlot.Spline.Active <> 0 Then
 			tModeI = tModeI + 1
 			_groupIndexes(tModeI) = 8
-			If _scatterPlot.Legend.TLab(_groupIndexes(tModeI)).Show = 0 Then
+			If _scatterPlot.Legend.TextLabels(_groupIndexes(tModeI)).Show = 0 Then
 				temp = False
 			Else
 				temp = True
@@ -126,7 +126,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 		If _scatterPlot.ConnLine.Active <> 0 Then
 			tModeI = tModeI + 1
 			_groupIndexes(tModeI) = 9
-			If _scatterPlot.Legend.TLab(_groupIndexes(tModeI)).Show = 0 Then
+			If _scatterPlot.Legend.TextLabels(_groupIndexes(tModeI)).Show = 0 Then
 				temp = False
 			Else
 				temp = True
@@ -138,7 +138,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 		If _scatterPlot.MeanLineVert.Active <> 0 Then
 			tModeI = tModeI + 1
 			_groupIndexes(tModeI) = 10
-			If _scatterPlot.Legend.TLab(_groupIndexes(tModeI)).Show = 0 Then
+			If _scatterPlot.Legend.TextLabels(_groupIndexes(tModeI)).Show = 0 Then
 				temp = False
 			Else
 				temp = True
@@ -150,7 +150,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 		If _scatterPlot.MeanLineHort.Active <> 0 Then
 			tModeI = tModeI + 1
 			_groupIndexes(tModeI) = 11
-			If _scatterPlot.Legend.TLab(_groupIndexes(tModeI)).Show = 0 Then
+			If _scatterPlot.Legend.TextLabels(_groupIndexes(tModeI)).Show = 0 Then
 				temp = False
 			Else
 				temp = True
@@ -162,7 +162,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 		If _scatterPlot.LinRegXY.Active <> 0 Then
 			tModeI = tModeI + 1
 			_groupIndexes(tModeI) = 12
-			If _scatterPlot.Legend.TLab(_groupIndexes(tModeI)).Show = 0 Then
+			If _scatterPlot.Legend.TextLabels(_groupIndexes(tModeI)).Show = 0 Then
 				temp = False
 			Else
 				temp = True
@@ -175,7 +175,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 		If _scatterPlot.OrthReg.Active <> 0 Then
 			tModeI = tModeI + 1
 			_groupIndexes(tModeI) = 13
-			If _scatterPlot.Legend.TLab(_groupIndexes(tModeI)).Show = 0 Then
+			If _scatterPlot.Legend.TextLabels(_groupIndexes(tModeI)).Show = 0 Then
 				temp = False
 			Else
 				temp = True
@@ -187,7 +187,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 		If _scatterPlot.ConBand.Active <> 0 Then
 			tModeI = tModeI + 1
 			_groupIndexes(tModeI) = 14
-			If _scatterPlot.Legend.TLab(_groupIndexes(tModeI)).Show = 0 Then
+			If _scatterPlot.Legend.TextLabels(_groupIndexes(tModeI)).Show = 0 Then
 				temp = False
 			Else
 				temp = True
@@ -199,7 +199,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 		If _scatterPlot.ProbEllipse.Active <> 0 Then
 			tModeI = tModeI + 1
 			_groupIndexes(tModeI) = 15
-			If _scatterPlot.Legend.TLab(_groupIndexes(tModeI)).Show = 0 Then
+			If _scatterPlot.Legend.TextLabels(_groupIndexes(tModeI)).Show = 0 Then
 				temp = False
 			Else
 				temp = True
@@ -211,7 +211,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 		If _scatterPlot.RobRegM.Active <> 0 Then
 			tModeI = tModeI + 1
 			_groupIndexes(tModeI) = 16
-			If _scatterPlot.Legend.TLab(_groupIndexes(tModeI)).Show = 0 Then
+			If _scatterPlot.Legend.TextLabels(_groupIndexes(tModeI)).Show = 0 Then
 				temp = False
 			Else
 				temp = True
@@ -223,7 +223,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 		If _scatterPlot.RobRegQ.Active <> 0 Then
 			tModeI = tModeI + 1
 			_groupIndexes(tModeI) = 17
-			If _scatterPlot.Legend.TLab(_groupIndexes(tModeI)).Show = 0 Then
+			If _scatterPlot.Legend.TextLabels(_groupIndexes(tModeI)).Show = 0 Then
 				temp = False
 			Else
 				temp = True
@@ -273,7 +273,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 		_scatterPlot.Legend.NumSLab = _scatterPlot.ExtraSymbols.NumRefs
 
 		' Preserve keeps the existing SLab entries while the array is resized to NumRefs.
-		ReDim Preserve _scatterPlot.Legend.SLab(_scatterPlot.ExtraSymbols.NumRefs)
+		ReDim Preserve _scatterPlot.Legend.SymbolLabels(_scatterPlot.ExtraSymbols.NumRefs)
 		PopulateRefLineList(k)
 	End Sub
 
@@ -309,18 +309,18 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 		Dim i As Integer
 		For i = 0 To _scatterPlot.Legend.NumVLab
 
-			RefLines(i) = _scatterPlot.Legend.VLab(i).Clone
+			RefLines(i) = _scatterPlot.Legend.ValueLabels2(i).Clone
 
 		Next i
 
 		'This section reads in extra lines and keeps the settings of lines that already exist
 		_scatterPlot.Legend.NumVLab = _scatterPlot.NumLines + _scatterPlot.NumExtraLines
-		ReDim _scatterPlot.Legend.VLab(_scatterPlot.Legend.NumVLab)
+		ReDim _scatterPlot.Legend.ValueLabels2(_scatterPlot.Legend.NumVLab)
 		Dim j As Integer
 		' Entries 0 to NumLines are kept by position. This needs the old NumVLab to be at least
 		' NumLines, or RefLines(j) is out of range.
 		For j = 0 To _scatterPlot.NumLines
-			_scatterPlot.Legend.VLab(j) = RefLines(j).Clone
+			_scatterPlot.Legend.ValueLabels2(j) = RefLines(j).Clone
 		Next j
 
 		Dim k, n, r As Integer
@@ -338,10 +338,10 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 			' lines fill slots 3 to 5.
 			LabNum = LabNum + 1
 			If k > 0 Then
-				_scatterPlot.Legend.VLab(LabNum) = RefLines(k).Clone
+				_scatterPlot.Legend.ValueLabels2(LabNum) = RefLines(k).Clone
 			Else
 				' A line with no earlier entry gets default settings and starts hidden (Show = 0).
-				With _scatterPlot.Legend.VLab(LabNum)
+				With _scatterPlot.Legend.ValueLabels2(LabNum)
 					.TxT.Text(1) = RLab
 					.TxT.Font = 1
 					.Title.Text(1) = StringTable.ReadString(50523)

@@ -19,7 +19,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
             If (FocusName = GetComboBox37.Name) Then
                 ' SelectedIndex is zero-based and _groupIndexes is read one-based. For example,
                 ' the third item (SelectedIndex 2) edits TLab(_groupIndexes(3)).
-                _scatterPlot.Legend.TLab(_groupIndexes(VariableListBox.SelectedIndex + 1)).TxT.Text = GetComboBox37.Text
+                _scatterPlot.Legend.TextLabels(_groupIndexes(VariableListBox.SelectedIndex + 1)).TxT.Text = GetComboBox37.Text
             ElseIf (FocusName = GetComboBox342.Name) Then
                 _scatterPlot.Axis(0).Label.Text = GetComboBox342.Text
             ElseIf (FocusName = GetComboBoxSlot05.Name) Then
@@ -145,12 +145,12 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 If e.NewValue = CheckState.Unchecked Then
                     ' GroupOrder maps the one-based list position to the GLab entry. Position 0
                     ' uses GroupOrder(1).
-                    .GLab(.GroupOrder(e.Index + 1)).Show = 0
+                    .GroupLabels(.GroupOrder(e.Index + 1)).Show = 0
                     ' The panel's enabled state follows the item most recently checked or
                     ' unchecked, not whether any item is still shown.
                     GetPanel51.Enabled = False
                 Else
-                    .GLab(.GroupOrder(e.Index + 1)).Show = 1
+                    .GroupLabels(.GroupOrder(e.Index + 1)).Show = 1
                     GetPanel51.Enabled = True
                 End If
                 StartBackgroundRedraw()
@@ -163,7 +163,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
             ' Only indexes from 1 to NumTLab are used. Any other value leaves the legend unchanged
             ' and starts no redraw.
             If (I <= _scatterPlot.Legend.NumTLab And I > 0) Then
-                With _scatterPlot.Legend.TLab(I)
+                With _scatterPlot.Legend.TextLabels(I)
                     If (e.NewValue = CheckState.Unchecked) Then
                         .Show = 0
                         GetPanel50.Enabled = False
@@ -188,7 +188,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
             J = _vLabIndexes(e.Index + 1)
             ' Indexes outside 1 to NumVLab are skipped without a redraw.
             If (J <= _scatterPlot.Legend.NumVLab And J > 0) Then
-                With _scatterPlot.Legend.VLab(J)
+                With _scatterPlot.Legend.ValueLabels2(J)
                     If e.NewValue = CheckState.Unchecked Then
                         .Show = 0
                         GetPanelNC20.Enabled = False
@@ -205,7 +205,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
             K = _sLabIndexes(e.Index + 1)
             ' Indexes outside 1 to NumSLab are skipped without a redraw.
             If K <= _scatterPlot.Legend.NumSLab And K > 0 Then
-                With _scatterPlot.Legend.SLab(K)
+                With _scatterPlot.Legend.SymbolLabels(K)
                     If e.NewValue = CheckState.Unchecked Then
                         .Show = 0
                         GetPanelNC70.Enabled = False

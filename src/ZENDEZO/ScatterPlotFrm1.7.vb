@@ -104,46 +104,46 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 _scatterPlot.Legend.ShiftH = CInt(get_YMaxSpinBox().Value)
 
             Case GetSpinBox12().Name
-                _scatterPlot.Legend.SLab(0).SymbolSize = CInt(GetSpinBox12().Value)
+                _scatterPlot.Legend.SymbolLabels(0).SymbolSize = CInt(GetSpinBox12().Value)
             Case GetSpinBox11().Name
                 ' The list position plus one is mapped through _sLabIndexes to the SLab slot.
                 ' SLab(0) is written only by its own box above. A stale index array here writes to
                 ' the wrong entry or throws IndexOutOfRangeException.
-                _scatterPlot.Legend.SLab(_sLabIndexes(get_XVariableListBox().SelectedIndex + 1)).SymbolSize = CInt(GetSpinBox11().Value)
+                _scatterPlot.Legend.SymbolLabels(_sLabIndexes(get_XVariableListBox().SelectedIndex + 1)).SymbolSize = CInt(GetSpinBox11().Value)
             Case GetSpinBox7().Name
-                _scatterPlot.Legend.GLab(0).SymbolSize = CInt(GetSpinBox7().Value)
+                _scatterPlot.Legend.GroupLabels(0).SymbolSize = CInt(GetSpinBox7().Value)
             Case GetGroupSymbolSizeSpinBox().Name
                 ' GroupOrder converts the list position to the GLab index, so the edit lands on
                 ' the group shown at that place in the list rather than on the group with that raw
                 ' number.
                 Dim qj As Integer = _scatterPlot.Legend.GroupOrder(get_GroupVariableListBox().SelectedIndex + 1)
-                _scatterPlot.Legend.GLab(qj).SymbolSize = CInt(GetGroupSymbolSizeSpinBox().Value)
+                _scatterPlot.Legend.GroupLabels(qj).SymbolSize = CInt(GetGroupSymbolSizeSpinBox().Value)
             Case get_MarkerSizeSpinBox().Name
                 Dim qj As Integer = _scatterPlot.Legend.GroupOrder(get_GroupVariableListBox().SelectedIndex + 1)
-                _scatterPlot.Legend.GLab(qj).VerticalSpace = CInt(get_MarkerSizeSpinBox().Value)
+                _scatterPlot.Legend.GroupLabels(qj).VerticalSpace = CInt(get_MarkerSizeSpinBox().Value)
             Case get_DecimalPlacesSpinBox().Name
-                _scatterPlot.Legend.TLab(_groupIndexes(get_VariableListBox().SelectedIndex + 1)).VerticalSpace = CInt(get_DecimalPlacesSpinBox().Value)
+                _scatterPlot.Legend.TextLabels(_groupIndexes(get_VariableListBox().SelectedIndex + 1)).VerticalSpace = CInt(get_DecimalPlacesSpinBox().Value)
             Case get_ConfidenceLevelSpinBox().Name
-                _scatterPlot.Legend.VLab(_vLabIndexes(get_YVariableListBox().SelectedIndex + 1)).VerticalSpace = CInt(get_ConfidenceLevelSpinBox().Value)
+                _scatterPlot.Legend.ValueLabels2(_vLabIndexes(get_YVariableListBox().SelectedIndex + 1)).VerticalSpace = CInt(get_ConfidenceLevelSpinBox().Value)
             Case get_XMinSpinBox2().Name
-                _scatterPlot.Legend.SLab(_sLabIndexes(get_XVariableListBox().SelectedIndex + 1)).VerticalSpace = CInt(get_XMinSpinBox2().Value)
+                _scatterPlot.Legend.SymbolLabels(_sLabIndexes(get_XVariableListBox().SelectedIndex + 1)).VerticalSpace = CInt(get_XMinSpinBox2().Value)
 
             Case GetSpinBox35().Name
-                _scatterPlot.Legend.TLab(0).Width = CInt(GetSpinBox35().Value)
+                _scatterPlot.Legend.TextLabels(0).Width = CInt(GetSpinBox35().Value)
             Case GetSpinBox27().Name
-                _scatterPlot.Legend.TLab(_groupIndexes(get_VariableListBox().SelectedIndex + 1)).Width = CInt(GetSpinBox27().Value)
+                _scatterPlot.Legend.TextLabels(_groupIndexes(get_VariableListBox().SelectedIndex + 1)).Width = CInt(GetSpinBox27().Value)
             Case GetSpinBox33().Name
-                _scatterPlot.Legend.TLab(0).Length = CInt(GetSpinBox33().Value)
+                _scatterPlot.Legend.TextLabels(0).Length = CInt(GetSpinBox33().Value)
             Case GetSpinBox30().Name
-                _scatterPlot.Legend.TLab(_groupIndexes(get_VariableListBox().SelectedIndex + 1)).Length = CInt(GetSpinBox30().Value)
+                _scatterPlot.Legend.TextLabels(_groupIndexes(get_VariableListBox().SelectedIndex + 1)).Length = CInt(GetSpinBox30().Value)
             Case GetSpinBoxNC54().Name
-                _scatterPlot.Legend.VLab(0).Width = CInt(GetSpinBoxNC54().Value)
+                _scatterPlot.Legend.ValueLabels2(0).Width = CInt(GetSpinBoxNC54().Value)
             Case GetSpinBoxNC28().Name
-                _scatterPlot.Legend.VLab(_vLabIndexes(get_YVariableListBox().SelectedIndex + 1)).Width = CInt(GetSpinBoxNC28().Value)
+                _scatterPlot.Legend.ValueLabels2(_vLabIndexes(get_YVariableListBox().SelectedIndex + 1)).Width = CInt(GetSpinBoxNC28().Value)
             Case GetSpinBoxNC58().Name
-                _scatterPlot.Legend.VLab(0).Length = CInt(GetSpinBoxNC58().Value)
+                _scatterPlot.Legend.ValueLabels2(0).Length = CInt(GetSpinBoxNC58().Value)
             Case GetSpinBoxNC24().Name
-                _scatterPlot.Legend.VLab(_vLabIndexes(get_YVariableListBox().SelectedIndex + 1)).Length = CInt(GetSpinBoxNC24().Value)
+                _scatterPlot.Legend.ValueLabels2(_vLabIndexes(get_YVariableListBox().SelectedIndex + 1)).Length = CInt(GetSpinBoxNC24().Value)
 
             Case GetSpinBoxSlot42().Name
                 _scatterPlot.PD.Margin(2) = CInt(GetSpinBoxSlot42().Value)

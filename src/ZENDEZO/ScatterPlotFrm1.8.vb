@@ -145,10 +145,10 @@ Namespace ZENDEZO
 					' _groupIndexes is offset by one from the list. With no list selection,
 					' SelectedIndex is -1 and element 0 is read.
 					LegendGroup = _groupIndexes(VariableListBox.SelectedIndex + 1)
-					_scatterPlot.Legend.TLab(LegendGroup).ShowSymbols = GetComboBox6().SelectedIndex
+					_scatterPlot.Legend.TextLabels(LegendGroup).ShowSymbols = GetComboBox6().SelectedIndex
 				ElseIf nm = GetComboBox7().Name Then
 					i = _groupIndexes(VariableListBox.SelectedIndex + 1)
-					_scatterPlot.Legend.TLab(i).LabelOrder = GetComboBox7().SelectedIndex
+					_scatterPlot.Legend.TextLabels(i).LabelOrder = GetComboBox7().SelectedIndex
 				ElseIf nm = XAxisComboBox.Name Then
 					_scatterPlot.Legend.EntryDirection = XAxisComboBox.SelectedIndex
 				ElseIf nm = GetComboBox8().Name Then

@@ -79,32 +79,32 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
                 SurfacePlot.Legend.Margin(2) = CInt(GetSpin03().Value)
 
             Case GetSpinBox262().Name
-                SurfacePlot.Legend.SLab(0).SymbolSize = CInt(GetSpinBox262().Value)
+                SurfacePlot.Legend.SymbolLabels(0).SymbolSize = CInt(GetSpinBox262().Value)
             Case GetSpinBox17().Name
                 ' _sLabIndexMap turns the list position plus one into an SLab index. SLab(0) is
                 ' set directly by GetSpinBox262, so the list never reaches it.
-                SurfacePlot.Legend.SLab(_sLabIndexMap(GetCheckedListBox44().SelectedIndex + 1)).SymbolSize = CType(GetSpinBox17().Value, Integer)
+                SurfacePlot.Legend.SymbolLabels(_sLabIndexMap(GetCheckedListBox44().SelectedIndex + 1)).SymbolSize = CType(GetSpinBox17().Value, Integer)
 
             Case GetSpinBoxControl06().Name
-                SurfacePlot.Legend.GLab(0).SymbolSize = CType(GetSpinBoxControl06().Value, Integer)
+                SurfacePlot.Legend.GroupLabels(0).SymbolSize = CType(GetSpinBoxControl06().Value, Integer)
 
             Case GetSpinBox39().Name
                 ' Same scheme as SLab: _vLabIndexMap plus one selects the VLab entry, and VLab(0)
                 ' has its own controls.
-                SurfacePlot.Legend.VLab(_vLabIndexMap(GetCheckedListBox45().SelectedIndex + 1)).VerticalSpace = CType(GetSpinBox39().Value, Integer)
+                SurfacePlot.Legend.ValueLabels2(_vLabIndexMap(GetCheckedListBox45().SelectedIndex + 1)).VerticalSpace = CType(GetSpinBox39().Value, Integer)
             Case GetSpinBox42().Name
-                SurfacePlot.Legend.SLab(_sLabIndexMap(GetCheckedListBox44().SelectedIndex + 1)).VerticalSpace = CType(GetSpinBox42().Value, Integer)
+                SurfacePlot.Legend.SymbolLabels(_sLabIndexMap(GetCheckedListBox44().SelectedIndex + 1)).VerticalSpace = CType(GetSpinBox42().Value, Integer)
             Case GetSpinBoxControl40().Name
-                SurfacePlot.Legend.VLab(0).Width = CType(GetSpinBoxControl40().Value, Integer)
+                SurfacePlot.Legend.ValueLabels2(0).Width = CType(GetSpinBoxControl40().Value, Integer)
 
             Case GetSpinBoxControl27().Name
-                SurfacePlot.Legend.VLab(_vLabIndexMap(GetCheckedListBox45().SelectedIndex + 1)).Width = CType(GetSpinBoxControl27().Value, Integer)
+                SurfacePlot.Legend.ValueLabels2(_vLabIndexMap(GetCheckedListBox45().SelectedIndex + 1)).Width = CType(GetSpinBoxControl27().Value, Integer)
 
             Case GetSpinBoxControl42().Name
-                SurfacePlot.Legend.VLab(0).Length = CType(GetSpinBoxControl42().Value, Integer)
+                SurfacePlot.Legend.ValueLabels2(0).Length = CType(GetSpinBoxControl42().Value, Integer)
 
             Case GetSpinBoxControl25().Name
-                SurfacePlot.Legend.VLab(_vLabIndexMap(GetCheckedListBox45().SelectedIndex + 1)).Length = CType(GetSpinBoxControl25().Value, Integer)
+                SurfacePlot.Legend.ValueLabels2(_vLabIndexMap(GetCheckedListBox45().SelectedIndex + 1)).Length = CType(GetSpinBoxControl25().Value, Integer)
             Case GetSpin17().Name
                 SurfacePlot.PlotData.Margin(3) = CType(GetSpin17().Value, Integer)
             Case GetSpin16().Name

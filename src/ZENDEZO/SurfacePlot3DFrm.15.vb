@@ -37,7 +37,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         ' 1..NumVLab leaves the controls as they were.
         Dim labIndex = _vLabIndexMap(index + 1)
         If labIndex <= SurfacePlot.Legend.NumVLab And labIndex > 0 Then
-            With SurfacePlot.Legend.VLab(labIndex)
+            With SurfacePlot.Legend.ValueLabels2(labIndex)
                 If .Show = 0 Then
                     GetPanelControl23().Enabled = False
                 Else
@@ -98,7 +98,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         ' Same mapping as for vertical labels; an SLab index outside 1..NumSLab loads nothing.
         Dim labIndex = _sLabIndexMap(index + 1)
         If labIndex <= SurfacePlot.Legend.NumSLab And labIndex > 0 Then
-            With SurfacePlot.Legend.SLab(labIndex)
+            With SurfacePlot.Legend.SymbolLabels(labIndex)
                 ' Unlike the vertical-label handler, this one writes the item's checked state back
                 ' to Show.
                 If isChecked = False Then

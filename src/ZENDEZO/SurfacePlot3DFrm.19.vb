@@ -178,7 +178,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         _vLabIndexMap(count) = i  'Save index
         ' VLab is indexed by line number, so line i's legend label is VLab(i) even when earlier
         ' lines are skipped.
-        If SurfacePlot.Legend.VLab(i).Show = 0 Then isChecked = False Else isChecked = True
+        If SurfacePlot.Legend.ValueLabels2(i).Show = 0 Then isChecked = False Else isChecked = True
         GetCheckedListBox45().Items.Add(StringTable.ReadString(62018) & i.ToString, isChecked)
       End If
     Next
@@ -187,8 +187,8 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
     For i As Integer = SurfacePlot.NumLines + 1 To SurfacePlot.Legend.NumVLab
       count = count + 1
       _vLabIndexMap(count) = i
-      If SurfacePlot.Legend.VLab(i).Show = 0 Then isChecked = False Else isChecked = True
-      GetCheckedListBox45().Items.Add(SurfacePlot.Legend.VLab(i).RefLineLabel, isChecked)
+      If SurfacePlot.Legend.ValueLabels2(i).Show = 0 Then isChecked = False Else isChecked = True
+      GetCheckedListBox45().Items.Add(SurfacePlot.Legend.ValueLabels2(i).RefLineLabel, isChecked)
     Next
 
     ' When no label is listed, the selection is left unset.
@@ -235,7 +235,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         _sLabIndexMap(count) = i      'Save index
         ' The checked state comes from the legend's SLab entry, while Ref(i).Active only decides
         ' whether the reference is listed.
-        If SurfacePlot.Legend.SLab(i).Show = 0 Then
+        If SurfacePlot.Legend.SymbolLabels(i).Show = 0 Then
           isChecked = False
         Else
           isChecked = True

@@ -112,7 +112,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 
         ' Save
         For i = 0 To SurfacePlot.Legend.NumVLab
-            LB(i) = SurfacePlot.Legend.VLab(i).Clone
+            LB(i) = SurfacePlot.Legend.ValueLabels2(i).Clone
         Next i
 
         Dim k As Integer
@@ -122,11 +122,11 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 
         ' Expand
         SurfacePlot.Legend.NumVLab = SurfacePlot.NumLines + SurfacePlot.NumExtraLines
-        ReDim SurfacePlot.Legend.VLab(0 To SurfacePlot.Legend.NumVLab)
+        ReDim SurfacePlot.Legend.ValueLabels2(0 To SurfacePlot.Legend.NumVLab)
 
         ' Fill Lines block
         For i = 0 To SurfacePlot.NumLines
-            SurfacePlot.Legend.VLab(i) = LB(i).Clone
+            SurfacePlot.Legend.ValueLabels2(i) = LB(i).Clone
         Next i
 
         j = SurfacePlot.NumLines
@@ -149,12 +149,12 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 
             ' Fill Extra Lines block
             If j1 > 0 Then
-                SurfacePlot.Legend.VLab(j) = LB(j1).Clone
+                SurfacePlot.Legend.ValueLabels2(j) = LB(j1).Clone
 
             Else
 
                 ' Create a new variable name
-                With SurfacePlot.Legend.VLab(j)
+                With SurfacePlot.Legend.ValueLabels2(j)
                     .TxT.SetText(1, x)
                     .TxT.SetEnabled(1)
                     .Title.SetText(1, Reporting.StringTable.ReadString(50523))

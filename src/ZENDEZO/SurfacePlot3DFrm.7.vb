@@ -379,46 +379,46 @@ Partial Public Class SurfacePlot3DFrm
 				' and with no row selected (SelectedIndex = -1) the lookup reads key 0. Every VLab
 				' case below uses the same lookup on CheckedListBox45.
 				Dim lv As Integer = _vLabIndexMap(CheckedListBox45.SelectedIndex + 1)
-				PlotRenderer3.SetFlagFromCheckBox(CheckBox13, SurfacePlot.Legend.VLab(lv).NewColumn)
+				PlotRenderer3.SetFlagFromCheckBox(CheckBox13, SurfacePlot.Legend.ValueLabels2(lv).NewColumn)
 			Case CheckBox142.Name
 				' This is the same lookup for SLab entries, through _sLabIndexMap and
 				' CheckedListBox44. The flag changed belongs to the SLab entry selected at the
 				' moment the box is clicked.
 				Dim slv As Integer = _sLabIndexMap(CheckedListBox44.SelectedIndex + 1)
-				PlotRenderer3.SetFlagFromCheckBox(CheckBox142, SurfacePlot.Legend.SLab(slv).NewColumn)
+				PlotRenderer3.SetFlagFromCheckBox(CheckBox142, SurfacePlot.Legend.SymbolLabels(slv).NewColumn)
 			Case CheckBox40.Name
 				Dim lv As Integer = _vLabIndexMap(CheckedListBox45.SelectedIndex + 1)
-				PlotRenderer3.ToggleControlAndFlag(CheckBox40, Panel38, SurfacePlot.Legend.VLab(lv).ShowVertSpace)
+				PlotRenderer3.ToggleControlAndFlag(CheckBox40, Panel38, SurfacePlot.Legend.ValueLabels2(lv).ShowVertSpace)
 			Case CheckBox43.Name
 				Dim slv As Integer = _sLabIndexMap(CheckedListBox44.SelectedIndex + 1)
-				PlotRenderer3.ToggleControlAndFlag(CheckBox43, Panel41, SurfacePlot.Legend.SLab(slv).ShowVertSpace)
+				PlotRenderer3.ToggleControlAndFlag(CheckBox43, Panel41, SurfacePlot.Legend.SymbolLabels(slv).ShowVertSpace)
 			Case CheckBox53.Name
 				Dim lv As Integer = _vLabIndexMap(CheckedListBox45.SelectedIndex + 1)
-				PlotRenderer3.ToggleControlAndFlag(CheckBox53, Panel49, SurfacePlot.Legend.VLab(lv).CustomTitle)
+				PlotRenderer3.ToggleControlAndFlag(CheckBox53, Panel49, SurfacePlot.Legend.ValueLabels2(lv).CustomTitle)
 			Case CheckBoxA.Name
 				Dim slv As Integer = _sLabIndexMap(CheckedListBox44.SelectedIndex + 1)
-				PlotRenderer3.ToggleControlAndFlag(CheckBoxA, Panel542, SurfacePlot.Legend.SLab(slv).CustomTitle)
+				PlotRenderer3.ToggleControlAndFlag(CheckBoxA, Panel542, SurfacePlot.Legend.SymbolLabels(slv).CustomTitle)
 			Case CheckBoxControl36.Name
 				Dim lv As Integer = _vLabIndexMap(CheckedListBox45.SelectedIndex + 1)
-				PlotRenderer3.ToggleControlAndFlag(CheckBoxControl36, PanelControl30, SurfacePlot.Legend.VLab(lv).CustomFont)
+				PlotRenderer3.ToggleControlAndFlag(CheckBoxControl36, PanelControl30, SurfacePlot.Legend.ValueLabels2(lv).CustomFont)
 			Case CheckBoxControl35.Name
 				Dim lv As Integer = _vLabIndexMap(CheckedListBox45.SelectedIndex + 1)
-				PlotRenderer3.ToggleControlAndFlag(CheckBoxControl35, PanelControl28, SurfacePlot.Legend.VLab(lv).CustomLayout)
+				PlotRenderer3.ToggleControlAndFlag(CheckBoxControl35, PanelControl28, SurfacePlot.Legend.ValueLabels2(lv).CustomLayout)
 			Case CheckBoxControl34.Name
 				Dim lv As Integer = _vLabIndexMap(CheckedListBox45.SelectedIndex + 1)
-				PlotRenderer3.ToggleControlAndFlag(CheckBoxControl34, PanelControl26, SurfacePlot.Legend.VLab(lv).CustomWidth)
+				PlotRenderer3.ToggleControlAndFlag(CheckBoxControl34, PanelControl26, SurfacePlot.Legend.ValueLabels2(lv).CustomWidth)
 			Case CheckBoxControl33.Name
 				Dim lv As Integer = _vLabIndexMap(CheckedListBox45.SelectedIndex + 1)
-				PlotRenderer3.ToggleControlAndFlag(CheckBoxControl33, PanelControl24, SurfacePlot.Legend.VLab(lv).CustomLength)
+				PlotRenderer3.ToggleControlAndFlag(CheckBoxControl33, PanelControl24, SurfacePlot.Legend.ValueLabels2(lv).CustomLength)
 			Case CheckBoxControl55.Name
 				Dim slv As Integer = _sLabIndexMap(CheckedListBox44.SelectedIndex + 1)
-				PlotRenderer3.ToggleControlAndFlag(CheckBoxControl55, PanelControl51, SurfacePlot.Legend.SLab(slv).CustomFont)
+				PlotRenderer3.ToggleControlAndFlag(CheckBoxControl55, PanelControl51, SurfacePlot.Legend.SymbolLabels(slv).CustomFont)
 			Case CheckBoxControl54.Name
 				Dim slv As Integer = _sLabIndexMap(CheckedListBox44.SelectedIndex + 1)
-				PlotRenderer3.ToggleControlAndFlag(CheckBoxControl54, PanelControl49, SurfacePlot.Legend.SLab(slv).CustomLayout)
+				PlotRenderer3.ToggleControlAndFlag(CheckBoxControl54, PanelControl49, SurfacePlot.Legend.SymbolLabels(slv).CustomLayout)
 			Case CheckBox19.Name
 				Dim slv As Integer = _sLabIndexMap(CheckedListBox44.SelectedIndex + 1)
-				PlotRenderer3.ToggleControlAndFlag(CheckBox19, Panel16, SurfacePlot.Legend.SLab(slv).CustomSize)
+				PlotRenderer3.ToggleControlAndFlag(CheckBox19, Panel16, SurfacePlot.Legend.SymbolLabels(slv).CustomSize)
 
 			' Title boxes cover only Title1 and Title2 at indices 3 and 2.
 			Case CheckBox043.Name

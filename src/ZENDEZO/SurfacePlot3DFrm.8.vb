@@ -132,58 +132,58 @@ Partial Public Class SurfacePlot3DFrm
 
          Case Button013.Name
             CurrentItemId = 19
-            AxisHelper.EditTextLine(Button013, SurfacePlot.Legend.GLab(0).TxT, StringTable.ReadString(49581), FormType)
+            AxisHelper.EditTextLine(Button013, SurfacePlot.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), FormType)
          Case ButtonControl14.Name
             CurrentItemId = 26
-            AxisHelper.EditTextLine(ButtonControl14, SurfacePlot.Legend.VLab(0).TxT, StringTable.ReadString(49932), FormType)
+            AxisHelper.EditTextLine(ButtonControl14, SurfacePlot.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), FormType)
          Case ButtonControl31.Name
             CurrentItemId = 27
             ' List position n maps through _vLabIndexMap(n + 1). With nothing selected,
             ' SelectedIndex is -1, so entry 0 of the map is read.
             vTextIndex = _vLabIndexMap(CheckedListBox45.SelectedIndex + 1)
-            AxisHelper.EditTextLine(ButtonControl31, SurfacePlot.Legend.VLab(vTextIndex).TxT, StringTable.ReadString(50023) & vTextIndex.ToString() & StringTable.ReadString(49767), FormType)
+            AxisHelper.EditTextLine(ButtonControl31, SurfacePlot.Legend.ValueLabels2(vTextIndex).TxT, StringTable.ReadString(50023) & vTextIndex.ToString() & StringTable.ReadString(49767), FormType)
          Case ButtonControl13.Name
             CurrentItemId = 28
             ' This always edits VLab(0); the entry chosen in CheckedListBox45 is handled by
             ' ButtonControl29.
-            AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank3, 3, StringTable.ReadString(50060), SurfacePlot.Legend.VLab(0).TxT, FormType)
+            AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank3, 3, StringTable.ReadString(50060), SurfacePlot.Legend.ValueLabels2(0).TxT, FormType)
          Case ButtonControl29.Name
             CurrentItemId = 29
             vLayoutIndex = _vLabIndexMap(CheckedListBox45.SelectedIndex + 1)
-            AxisHelper.EditLayout3D(CType(3, ChartBuilder.LabelTarget), 3, StringTable.ReadString(50023) & vLayoutIndex.ToString() & StringTable.ReadString(49740), SurfacePlot.Legend.VLab(vLayoutIndex).TxT, FormType)
+            AxisHelper.EditLayout3D(CType(3, ChartBuilder.LabelTarget), 3, StringTable.ReadString(50023) & vLayoutIndex.ToString() & StringTable.ReadString(49740), SurfacePlot.Legend.ValueLabels2(vLayoutIndex).TxT, FormType)
 
          Case ButtonControl20.Name
             CurrentItemId = 30
-            AxisHelper.EditTextLine(ButtonControl20, SurfacePlot.Legend.SLab(0).TxT, StringTable.ReadString(50121), FormType)
+            AxisHelper.EditTextLine(ButtonControl20, SurfacePlot.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), FormType)
          Case ButtonControl52.Name
             CurrentItemId = 31
             sTextIndex = _sLabIndexMap(CheckedListBox44.SelectedIndex + 1)
-            AxisHelper.EditTextLine(ButtonControl52, SurfacePlot.Legend.SLab(sTextIndex).TxT, StringTable.ReadString(50216) & sTextIndex.ToString() & StringTable.ReadString(49767), FormType)
+            AxisHelper.EditTextLine(ButtonControl52, SurfacePlot.Legend.SymbolLabels(sTextIndex).TxT, StringTable.ReadString(50216) & sTextIndex.ToString() & StringTable.ReadString(49767), FormType)
          Case ButtonControl19.Name
             CurrentItemId = 32
-            AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank3, 3, StringTable.ReadString(50257), SurfacePlot.Legend.SLab(0).TxT, FormType)
+            AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank3, 3, StringTable.ReadString(50257), SurfacePlot.Legend.SymbolLabels(0).TxT, FormType)
          Case ButtonControl50.Name
             CurrentItemId = 33
             sLayoutIndex = _sLabIndexMap(CheckedListBox44.SelectedIndex + 1)
-            AxisHelper.EditLayout3D(CType(3, ChartBuilder.LabelTarget), 3, StringTable.ReadString(50216) & sLayoutIndex.ToString() & StringTable.ReadString(49740), SurfacePlot.Legend.SLab(sLayoutIndex).TxT, FormType)
+            AxisHelper.EditLayout3D(CType(3, ChartBuilder.LabelTarget), 3, StringTable.ReadString(50216) & sLayoutIndex.ToString() & StringTable.ReadString(49740), SurfacePlot.Legend.SymbolLabels(sLayoutIndex).TxT, FormType)
 
          Case Button51.Name
             CurrentItemId = 39
             vTitleIndex = _vLabIndexMap(CheckedListBox45.SelectedIndex + 1)
-            AxisHelper.EditTextLine(Button51, SurfacePlot.Legend.VLab(vTitleIndex).Title, StringTable.ReadString(50526), FormType)
+            AxisHelper.EditTextLine(Button51, SurfacePlot.Legend.ValueLabels2(vTitleIndex).Title, StringTable.ReadString(50526), FormType)
          Case Button50.Name
             CurrentItemId = 40
             vTitleLayoutIndex = _vLabIndexMap(CheckedListBox45.SelectedIndex + 1)
-            AxisHelper.EditLayout3D(CType(3, ChartBuilder.LabelTarget), 3, StringTable.ReadString(50619) & vTitleLayoutIndex.ToString() & StringTable.ReadString(50403), SurfacePlot.Legend.VLab(vTitleLayoutIndex).Title, FormType)
+            AxisHelper.EditLayout3D(CType(3, ChartBuilder.LabelTarget), 3, StringTable.ReadString(50619) & vTitleLayoutIndex.ToString() & StringTable.ReadString(50403), SurfacePlot.Legend.ValueLabels2(vTitleLayoutIndex).Title, FormType)
 
          Case ButtonB.Name
             CurrentItemId = 41
             sTitleIndex = _sLabIndexMap(CheckedListBox44.SelectedIndex + 1)
-            AxisHelper.EditTextLine(Button51, SurfacePlot.Legend.SLab(sTitleIndex).Title, StringTable.ReadString(50526), FormType)
+            AxisHelper.EditTextLine(Button51, SurfacePlot.Legend.SymbolLabels(sTitleIndex).Title, StringTable.ReadString(50526), FormType)
          Case ButtonA.Name
             CurrentItemId = 42
             sTitleLayoutIndex = _sLabIndexMap(CheckedListBox44.SelectedIndex + 1)
-            AxisHelper.EditLayout3D(CType(3, ChartBuilder.LabelTarget), 3, StringTable.ReadString(50216) & sTitleLayoutIndex.ToString() & StringTable.ReadString(50403), SurfacePlot.Legend.SLab(sTitleLayoutIndex).Title, FormType)
+            AxisHelper.EditLayout3D(CType(3, ChartBuilder.LabelTarget), 3, StringTable.ReadString(50216) & sTitleLayoutIndex.ToString() & StringTable.ReadString(50403), SurfacePlot.Legend.SymbolLabels(sTitleLayoutIndex).Title, FormType)
 
          Case Button112.Name
             CurrentItemId = 201
@@ -274,18 +274,18 @@ Partial Public Class SurfacePlot3DFrm
             oldNumVLab = SurfacePlot.Legend.NumVLab
             ReDim savedVLab(oldNumVLab)
             For vIdx = 0 To SurfacePlot.Legend.NumVLab
-               savedVLab(vIdx) = CType(SurfacePlot.Legend.VLab(vIdx).Clone(), LegendGroupType)
+               savedVLab(vIdx) = CType(SurfacePlot.Legend.ValueLabels2(vIdx).Clone(), LegendGroupType)
             Next
             SurfacePlot.Legend.NumVLab = SurfacePlot.NumLines + SurfacePlot.NumExtraLines
-            ReDim SurfacePlot.Legend.VLab(SurfacePlot.Legend.NumVLab)
+            ReDim SurfacePlot.Legend.ValueLabels2(SurfacePlot.Legend.NumVLab)
             legendCount = 0
             ' Index NumLines is the only slot built from scratch; every other entry reuses a saved
             ' one.
             For lineIdx = 0 To SurfacePlot.NumLines
                If lineIdx < SurfacePlot.NumLines Then
-                  SurfacePlot.Legend.VLab(lineIdx) = CType(savedVLab(lineIdx).Clone(), LegendGroupType)
+                  SurfacePlot.Legend.ValueLabels2(lineIdx) = CType(savedVLab(lineIdx).Clone(), LegendGroupType)
                Else
-                  PlotRenderer3.ConfigureLegendGroup(3, SurfacePlot.NumLines, SurfacePlot.Legend.VLab(lineIdx))
+                  PlotRenderer3.ConfigureLegendGroup(3, SurfacePlot.NumLines, SurfacePlot.Legend.ValueLabels2(lineIdx))
                End If
                legendCount += 1
             Next
@@ -293,7 +293,7 @@ Partial Public Class SurfacePlot3DFrm
             ' reads saved up to index NumLines - 1 + NumExtraLines, so the old NumVLab must reach
             ' that index.
             For extraIdx = 1 To SurfacePlot.NumExtraLines
-               SurfacePlot.Legend.VLab(extraIdx + SurfacePlot.NumLines) = CType(savedVLab(extraIdx + SurfacePlot.NumLines - 1).Clone(), LegendGroupType)
+               SurfacePlot.Legend.ValueLabels2(extraIdx + SurfacePlot.NumLines) = CType(savedVLab(extraIdx + SurfacePlot.NumLines - 1).Clone(), LegendGroupType)
             Next
             ' List position NumLines - 1 is the new Line(NumLines) under the +1 offset.
             PopulateLineList(SurfacePlot.NumLines - 1)
@@ -307,7 +307,7 @@ Partial Public Class SurfacePlot3DFrm
                PlotFormFactory.RemoveArrayItem(SurfacePlot.NumLines, lineSel, SurfacePlot.Line)
                ' The same index is removed from VLab, so each legend entry stays at the index of
                ' its line.
-               PlotFormFactory.RemoveArrayItem(SurfacePlot.Legend.NumVLab, lineSel, SurfacePlot.Legend.VLab)
+               PlotFormFactory.RemoveArrayItem(SurfacePlot.Legend.NumVLab, lineSel, SurfacePlot.Legend.ValueLabels2)
                PopulateLineList(SurfacePlot.NumLines - 1)
                PopulateLegendList(SurfacePlot.NumLines - 1)
             End If
@@ -356,8 +356,8 @@ Partial Public Class SurfacePlot3DFrm
             ' Symbol legend entries follow refs one to one. SLab is grown with Preserve because,
             ' unlike VLab, nothing sits after the new entry.
             SurfacePlot.Legend.NumSLab = SurfacePlot.ExtraSymbols.NumRefs
-            ReDim Preserve SurfacePlot.Legend.SLab(SurfacePlot.ExtraSymbols.NumRefs)
-            PlotRenderer3.ConfigureLegendGroup(4, SurfacePlot.ExtraSymbols.NumRefs, SurfacePlot.Legend.SLab(SurfacePlot.ExtraSymbols.NumRefs))
+            ReDim Preserve SurfacePlot.Legend.SymbolLabels(SurfacePlot.ExtraSymbols.NumRefs)
+            PlotRenderer3.ConfigureLegendGroup(4, SurfacePlot.ExtraSymbols.NumRefs, SurfacePlot.Legend.SymbolLabels(SurfacePlot.ExtraSymbols.NumRefs))
             PopulateGroupList(groupSel)
             PopulateRefList(SurfacePlot.ExtraSymbols.NumRefs)
 
@@ -376,7 +376,7 @@ Partial Public Class SurfacePlot3DFrm
                ' Value is removed using the local count taken before any removal, not
                ' ExtraSymbols.NumGroups, which the Group removal was given.
                PlotFormFactory.RemoveArrayItem(numGroups, removeSel, SurfacePlot.ExtraSymbols.Value)
-               PlotFormFactory.RemoveArrayItem(SurfacePlot.Legend.NumSLab, removeSel, SurfacePlot.Legend.SLab)
+               PlotFormFactory.RemoveArrayItem(SurfacePlot.Legend.NumSLab, removeSel, SurfacePlot.Legend.SymbolLabels)
                PopulateGroupList(nextSel)
                PopulateRefList(nextSel)
             End If

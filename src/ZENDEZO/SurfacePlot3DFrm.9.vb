@@ -150,10 +150,10 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
             ' A mapped number of 0 or one above NumVLab is ignored, and the plot is not redrawn.
             If JLab <= (SurfacePlot.Legend.NumVLab) And JLab > 0 Then
                 If e.NewValue = CheckState.Unchecked Then
-                    SurfacePlot.Legend.VLab(JLab).Show = 0
+                    SurfacePlot.Legend.ValueLabels2(JLab).Show = 0
                     GetPanelControl23().Enabled = False
                 Else
-                    SurfacePlot.Legend.VLab(JLab).Show = 1
+                    SurfacePlot.Legend.ValueLabels2(JLab).Show = 1
                     GetPanelControl23().Enabled = True
                 End If
                 RefreshPlot(False)
@@ -165,10 +165,10 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
             JLab = _sLabIndexMap(e.Index + 1)
             If JLab <= (SurfacePlot.Legend.NumSLab) And JLab > 0 Then
                 If e.NewValue = CheckState.Unchecked Then
-                    SurfacePlot.Legend.SLab(JLab).Show = 0
+                    SurfacePlot.Legend.SymbolLabels(JLab).Show = 0
                     GetPanelControl48().Enabled = False
                 Else
-                    SurfacePlot.Legend.SLab(JLab).Show = 1
+                    SurfacePlot.Legend.SymbolLabels(JLab).Show = 1
                     GetPanelControl48().Enabled = True
                 End If
                 RefreshPlot(False)
@@ -257,13 +257,13 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
                         ' Legend text boxes find the label through the same index maps as the
                         ' check lists. This keeps the boxes and the lists pointing at the same
                         ' VLab or SLab.
-                        SurfacePlot.Legend.VLab(_vLabIndexMap(GetCheckedListBox45().SelectedIndex + 1)).TxT.Text = GetTextBox4().Text
+                        SurfacePlot.Legend.ValueLabels2(_vLabIndexMap(GetCheckedListBox45().SelectedIndex + 1)).TxT.Text = GetTextBox4().Text
                     ElseIf ICtl = GetTextBox5().Name Then
-                        SurfacePlot.Legend.SLab(_sLabIndexMap(GetCheckedListBox44().SelectedIndex + 1)).TxT.Text = GetTextBox5().Text
+                        SurfacePlot.Legend.SymbolLabels(_sLabIndexMap(GetCheckedListBox44().SelectedIndex + 1)).TxT.Text = GetTextBox5().Text
                     ElseIf ICtl = GetTextBox52().Name Then
-                        SurfacePlot.Legend.VLab(_vLabIndexMap(GetCheckedListBox45().SelectedIndex + 1)).Title.Text = GetTextBox52().Text
+                        SurfacePlot.Legend.ValueLabels2(_vLabIndexMap(GetCheckedListBox45().SelectedIndex + 1)).Title.Text = GetTextBox52().Text
                     ElseIf ICtl = GetTextBoxA().Name Then
-                        SurfacePlot.Legend.SLab(_sLabIndexMap(GetCheckedListBox44().SelectedIndex + 1)).Title.Text = GetTextBoxA().Text
+                        SurfacePlot.Legend.SymbolLabels(_sLabIndexMap(GetCheckedListBox44().SelectedIndex + 1)).Title.Text = GetTextBoxA().Text
 
                     End If
 

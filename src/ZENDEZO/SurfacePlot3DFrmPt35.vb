@@ -312,7 +312,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         SurfacePlot.Legend.NumSLab = SurfacePlot.ExtraSymbols.NumRefs
         ' Upper bound NumRefs gives NumRefs + 1 slots; for NumRefs 3 that is SLab(0) to SLab(3).
         ' Preserve keeps the existing labels.
-        ReDim Preserve SurfacePlot.Legend.SLab(SurfacePlot.ExtraSymbols.NumRefs)
+        ReDim Preserve SurfacePlot.Legend.SymbolLabels(SurfacePlot.ExtraSymbols.NumRefs)
 
         PopulateRefList(Var)
 

@@ -72,11 +72,11 @@ Partial Public NotInheritable Class ViolinPlotFrm
                     ' GroupOrder maps the list row to a group index, so row order may differ from
                     ' GLab order.
                     IndexY = Me._violinPlot.Legend.GroupOrder(GetCheckList1().SelectedIndex + 1)
-                    Me._violinPlot.Legend.GLab(IndexY).TxT.Text = CType(GetTextBox1(), TextBox).Text
+                    Me._violinPlot.Legend.GroupLabels(IndexY).TxT.Text = CType(GetTextBox1(), TextBox).Text
                 ElseIf Nm = CType(GetTextBoxSlot19(), Control).Name Then
                     ' _tLabIndexMap turns a list position into a TLab index. With SelectedIndex 1
                     ' it reads _tLabIndexMap(2).
-                    With Me._violinPlot.Legend.TLab(_tLabIndexMap(GetCheckedListBoxSlot24().SelectedIndex + 1))
+                    With Me._violinPlot.Legend.TextLabels(_tLabIndexMap(GetCheckedListBoxSlot24().SelectedIndex + 1))
                         .CombiningText = CType(GetTextBoxSlot19(), TextBox).Text
                     End With
                 ElseIf Nm = CType(get_TitleTextBox(), Control).Name Then
@@ -84,22 +84,22 @@ Partial Public NotInheritable Class ViolinPlotFrm
                         .CombiningText = CType(get_TitleTextBox(), TextBox).Text
                     End With
                 ElseIf Nm = CType(GetTextBox01(), Control).Name Then
-                    Me._violinPlot.Legend.VLab(_vLabIndexMap(GetCheckedList01().SelectedIndex + 1)).TxT.Text = CType(GetTextBox01(), TextBox).Text
+                    Me._violinPlot.Legend.ValueLabels2(_vLabIndexMap(GetCheckedList01().SelectedIndex + 1)).TxT.Text = CType(GetTextBox01(), TextBox).Text
                 ElseIf Nm = CType(GetTextBox03(), Control).Name Then
-                    Me._violinPlot.Legend.SLab(_sLabIndexMap(GetCheckedListBox01().SelectedIndex + 1)).TxT.Text = CType(GetTextBox03(), TextBox).Text
+                    Me._violinPlot.Legend.SymbolLabels(_sLabIndexMap(GetCheckedListBox01().SelectedIndex + 1)).TxT.Text = CType(GetTextBox03(), TextBox).Text
                 ElseIf Nm = CType(GetTextBox2(), Control).Name Then
                     IndexY = Me._violinPlot.Legend.GroupOrder(GetCheckList1().SelectedIndex + 1)
-                    Me._violinPlot.Legend.GLab(IndexY).Title.Text = CType(GetTextBox2(), TextBox).Text
+                    Me._violinPlot.Legend.GroupLabels(IndexY).Title.Text = CType(GetTextBox2(), TextBox).Text
                 ElseIf Nm = CType(get_SearchTextBox(), Control).Name Then
                     Me._violinPlot.LegendBP.Lab(_bpLabIndexMap(get_GroupsListBox().SelectedIndex + 1)).TxT.Text = CType(get_SearchTextBox(), TextBox).Text
                 ElseIf Nm = CType(get_LabelTextBox(), Control).Name Then
                     Me._violinPlot.LegendBP.Lab(_bpLabIndexMap(get_GroupsListBox().SelectedIndex + 1)).Title.Text = CType(get_LabelTextBox(), TextBox).Text
                 ElseIf Nm = CType(GetTextBoxSlot29(), Control).Name Then
-                    Me._violinPlot.Legend.TLab(_tLabIndexMap(GetCheckedListBoxSlot24().SelectedIndex + 1)).Title.Text = CType(GetTextBoxSlot29(), TextBox).Text
+                    Me._violinPlot.Legend.TextLabels(_tLabIndexMap(GetCheckedListBoxSlot24().SelectedIndex + 1)).Title.Text = CType(GetTextBoxSlot29(), TextBox).Text
                 ElseIf Nm = CType(GetTextBox3(), Control).Name Then
-                    Me._violinPlot.Legend.VLab(_vLabIndexMap(GetCheckedList01().SelectedIndex + 1)).Title.Text = CType(GetTextBox3(), TextBox).Text
+                    Me._violinPlot.Legend.ValueLabels2(_vLabIndexMap(GetCheckedList01().SelectedIndex + 1)).Title.Text = CType(GetTextBox3(), TextBox).Text
                 ElseIf Nm = CType(GetTextBox02(), Control).Name Then
-                    Me._violinPlot.Legend.SLab(_sLabIndexMap(GetCheckedListBox01().SelectedIndex + 1)).Title.Text = CType(GetTextBox02(), TextBox).Text
+                    Me._violinPlot.Legend.SymbolLabels(_sLabIndexMap(GetCheckedListBox01().SelectedIndex + 1)).Title.Text = CType(GetTextBox02(), TextBox).Text
                 ElseIf Nm = CType(GetTextBox28(), Control).Name Then
                     Me._violinPlot.HP.BinNumMinStr = CType(GetTextBox28(), TextBox).Text
                 ElseIf Nm = CType(GetTextBox38(), Control).Name Then

@@ -47,7 +47,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
 		Checked = CheckList1.GetItemChecked(CheckList1.SelectedIndex)
 		' The row's check state is written to .Show first, and the same flag enables or disables
 		' the panel for that group. The stored options are loaded into the controls after that.
-		With _violinPlot.Legend.GLab(Item)
+		With _violinPlot.Legend.GroupLabels(Item)
 			If Checked = False Then
 				.Show = 0
 				Me.Panel4.Enabled = False
@@ -197,7 +197,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
 			ChartHelpers.FillComboFromDelimited(Me.LabelComboBox, ItemS(Item - 1))
 
 			Which = Item
-			With _violinPlot.Legend.TLab(Which)
+			With _violinPlot.Legend.TextLabels(Which)
 
 				If Checked = False Then
 					.Show = 0
@@ -311,7 +311,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
 		Which = _vLabIndexMap(Item + 1)
 
 		If Which <= _violinPlot.Legend.NumVLab And Which > 0 Then
-			With _violinPlot.Legend.VLab(Which)
+			With _violinPlot.Legend.ValueLabels2(Which)
 				If Checked = False Then
 					.Show = 0
 					Me.Panel73.Enabled = False

@@ -22,7 +22,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
         ' Entries that map to 0 or past NumSLab are ignored, so no control changes and no redraw
         ' starts.
         If LagNum2 > _violinPlot.Legend.NumSLab Or LagNum2 <= 0 Then Exit Sub
-        With _violinPlot.Legend.SLab(LagNum2)
+        With _violinPlot.Legend.SymbolLabels(LagNum2)
             If Checked = False Then
                 .Show = ShowIt.No
                 GetPanel022().Enabled = False

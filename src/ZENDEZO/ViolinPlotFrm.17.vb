@@ -743,20 +743,20 @@ Partial Public NotInheritable Class ViolinPlotFrm
         SetCheckPairEnabled(CheckBox51, Panel522, Panel03, _violinPlot.Legend.ShowGroups)
         SetCheckEnabled(ShowDensityCheckBox, Panel122, _violinPlot.LegendBP.Active)
 
-        SetCheckState(CheckBox7, _violinPlot.Legend.GLab(1).NewColumn)
-        SetCheckState(CheckBoxSlot33, _violinPlot.Legend.TLab(1).NewColumn)
-        SetCheckState(CheckBox022, _violinPlot.Legend.VLab(1).NewColumn)
-        SetCheckState(CheckBox09, _violinPlot.Legend.SLab(1).NewColumn)
+        SetCheckState(CheckBox7, _violinPlot.Legend.GroupLabels(1).NewColumn)
+        SetCheckState(CheckBoxSlot33, _violinPlot.Legend.TextLabels(1).NewColumn)
+        SetCheckState(CheckBox022, _violinPlot.Legend.ValueLabels2(1).NewColumn)
+        SetCheckState(CheckBox09, _violinPlot.Legend.SymbolLabels(1).NewColumn)
 
-        SetCheckEnabled(CheckBox6, SpinBox1, _violinPlot.Legend.GLab(1).ShowVertSpace)
-        SetCheckEnabled(CheckBoxSlot32, SpinBoxSlot31, _violinPlot.Legend.TLab(1).ShowVertSpace)
-        SetCheckEnabled(CheckBox01, SpinBox38, _violinPlot.Legend.VLab(1).ShowVertSpace)
-        SetCheckEnabled(CheckBox08, SpinBox01, _violinPlot.Legend.SLab(1).ShowVertSpace)
+        SetCheckEnabled(CheckBox6, SpinBox1, _violinPlot.Legend.GroupLabels(1).ShowVertSpace)
+        SetCheckEnabled(CheckBoxSlot32, SpinBoxSlot31, _violinPlot.Legend.TextLabels(1).ShowVertSpace)
+        SetCheckEnabled(CheckBox01, SpinBox38, _violinPlot.Legend.ValueLabels2(1).ShowVertSpace)
+        SetCheckEnabled(CheckBox08, SpinBox01, _violinPlot.Legend.SymbolLabels(1).ShowVertSpace)
 
-        SetCheckEnabled(CheckBox54, Panel52, _violinPlot.Legend.GLab(1).CustomTitle)
-        SetCheckEnabled(CheckBoxSlot30, PanelSlot26, _violinPlot.Legend.TLab(1).CustomTitle)
-        SetCheckEnabled(CheckBox124, Panel85, _violinPlot.Legend.VLab(1).CustomTitle)
-        SetCheckEnabled(CheckBox07, Panel032, _violinPlot.Legend.SLab(1).CustomTitle)
+        SetCheckEnabled(CheckBox54, Panel52, _violinPlot.Legend.GroupLabels(1).CustomTitle)
+        SetCheckEnabled(CheckBoxSlot30, PanelSlot26, _violinPlot.Legend.TextLabels(1).CustomTitle)
+        SetCheckEnabled(CheckBox124, Panel85, _violinPlot.Legend.ValueLabels2(1).CustomTitle)
+        SetCheckEnabled(CheckBox07, Panel032, _violinPlot.Legend.SymbolLabels(1).CustomTitle)
 
         Dim LabelLine As String = StringTable.GetString(60160)
 
@@ -966,7 +966,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
 
         SetComboIndexOnly(ColorComboBox, LabelOrderText, _violinPlot.LegendBP.Lab(1).LabelOrder)
 
-        SetTextBoxText(1, TextBoxSlot19, _violinPlot.Legend.TLab(1).CombiningText)
+        SetTextBoxText(1, TextBoxSlot19, _violinPlot.Legend.TextLabels(1).CombiningText)
         SetTextBoxText(1, TitleTextBox, _violinPlot.LegendBP.Lab(1).CombiningText)
 
         SetComboIndexOnly(ComboBox02, LegNumColumn, _violinPlot.Legend.NumColumns)
@@ -1009,16 +1009,16 @@ Partial Public NotInheritable Class ViolinPlotFrm
 
         SetSpinBoxValue(BinCountSpinBox, _violinPlot.LegendBP.Lab(1).VerticalSpace)
 
-        SetSpinBoxValue(SpinBox1, _violinPlot.Legend.GLab(1).VerticalSpace)
-        SetSpinBoxValue(SpinBoxSlot31, _violinPlot.Legend.TLab(1).VerticalSpace)
-        SetSpinBoxValue(SpinBox38, _violinPlot.Legend.VLab(1).VerticalSpace)
-        SetSpinBoxValue(SpinBox01, _violinPlot.Legend.SLab(1).VerticalSpace)
+        SetSpinBoxValue(SpinBox1, _violinPlot.Legend.GroupLabels(1).VerticalSpace)
+        SetSpinBoxValue(SpinBoxSlot31, _violinPlot.Legend.TextLabels(1).VerticalSpace)
+        SetSpinBoxValue(SpinBox38, _violinPlot.Legend.ValueLabels2(1).VerticalSpace)
+        SetSpinBoxValue(SpinBox01, _violinPlot.Legend.SymbolLabels(1).VerticalSpace)
 
-        SetSpinBoxValue(SpinBox76, _violinPlot.Legend.GLab(0).SymbolSize)
-        SetSpinBoxValue(SpinBox27, _violinPlot.Legend.GLab(1).SymbolSize)
+        SetSpinBoxValue(SpinBox76, _violinPlot.Legend.GroupLabels(0).SymbolSize)
+        SetSpinBoxValue(SpinBox27, _violinPlot.Legend.GroupLabels(1).SymbolSize)
 
-        SetSpinBoxValue(SpinBox012, _violinPlot.Legend.SLab(0).SymbolSize)
-        SetSpinBoxValue(SpinBox02, _violinPlot.Legend.SLab(1).SymbolSize)
+        SetSpinBoxValue(SpinBox012, _violinPlot.Legend.SymbolLabels(0).SymbolSize)
+        SetSpinBoxValue(SpinBox02, _violinPlot.Legend.SymbolLabels(1).SymbolSize)
 
         SetSpinBoxValue(WidthSpinBox, _violinPlot.LegendBP.Lab(0).SymbolSize)
         SetSpinBoxValue(HeightSpinBox, _violinPlot.LegendBP.Lab(1).SymbolSize)
@@ -1026,31 +1026,31 @@ Partial Public NotInheritable Class ViolinPlotFrm
         SetTextBoxText(1, SearchTextBox, _violinPlot.LegendBP.Lab(1).TxT.Text)
 
         ' Index 0 and index 1 of TLab and VLab fill separate width and length spin boxes.
-        SetSpinBoxValue(SpinBoxSlot47, _violinPlot.Legend.TLab(0).Width)
-        SetSpinBoxValue(SpinBoxSlot35, _violinPlot.Legend.TLab(1).Width)
-        SetSpinBoxValue(SpinBoxSlot49, _violinPlot.Legend.TLab(0).Length)
-        SetSpinBoxValue(SpinBoxSlot34, _violinPlot.Legend.TLab(1).Length)
+        SetSpinBoxValue(SpinBoxSlot47, _violinPlot.Legend.TextLabels(0).Width)
+        SetSpinBoxValue(SpinBoxSlot35, _violinPlot.Legend.TextLabels(1).Width)
+        SetSpinBoxValue(SpinBoxSlot49, _violinPlot.Legend.TextLabels(0).Length)
+        SetSpinBoxValue(SpinBoxSlot34, _violinPlot.Legend.TextLabels(1).Length)
 
-        SetSpinBoxValue(SpinBox92, _violinPlot.Legend.VLab(0).Width)
-        SetSpinBoxValue(SpinBox11, _violinPlot.Legend.VLab(0).Length)
-        SetSpinBoxValue(SpinBox5, _violinPlot.Legend.VLab(1).Width)
-        SetSpinBoxValue(SpinBox45, _violinPlot.Legend.VLab(1).Length)
+        SetSpinBoxValue(SpinBox92, _violinPlot.Legend.ValueLabels2(0).Width)
+        SetSpinBoxValue(SpinBox11, _violinPlot.Legend.ValueLabels2(0).Length)
+        SetSpinBoxValue(SpinBox5, _violinPlot.Legend.ValueLabels2(1).Width)
+        SetSpinBoxValue(SpinBox45, _violinPlot.Legend.ValueLabels2(1).Length)
 
         SetTextBoxText(1, LabelTextBox, _violinPlot.LegendBP.Lab(1).Title.Text)
 
-        SetTextBoxText(1, TextBox2, _violinPlot.Legend.GLab(1).Title.Text)
-        SetTextBoxText(1, TextBoxSlot29, _violinPlot.Legend.TLab(1).Title.Text)
-        SetTextBoxText(1, TextBox3, _violinPlot.Legend.VLab(1).Title.Text)
-        SetTextBoxText(1, TextBox02, _violinPlot.Legend.SLab(1).Title.Text)
-        SetTextBoxText(1, TextBox1, _violinPlot.Legend.GLab(1).TxT.Text)
-        SetComboValueText(LabelComboBox, StringTable.GetString(108328), _violinPlot.Legend.TLab(1).TxT.Text)
-        SetTextBoxText(1, TextBox01, _violinPlot.Legend.VLab(1).TxT.Text)
-        SetTextBoxText(1, TextBox03, _violinPlot.Legend.SLab(1).TxT.Text)
+        SetTextBoxText(1, TextBox2, _violinPlot.Legend.GroupLabels(1).Title.Text)
+        SetTextBoxText(1, TextBoxSlot29, _violinPlot.Legend.TextLabels(1).Title.Text)
+        SetTextBoxText(1, TextBox3, _violinPlot.Legend.ValueLabels2(1).Title.Text)
+        SetTextBoxText(1, TextBox02, _violinPlot.Legend.SymbolLabels(1).Title.Text)
+        SetTextBoxText(1, TextBox1, _violinPlot.Legend.GroupLabels(1).TxT.Text)
+        SetComboValueText(LabelComboBox, StringTable.GetString(108328), _violinPlot.Legend.TextLabels(1).TxT.Text)
+        SetTextBoxText(1, TextBox01, _violinPlot.Legend.ValueLabels2(1).TxT.Text)
+        SetTextBoxText(1, TextBox03, _violinPlot.Legend.SymbolLabels(1).TxT.Text)
 
-        SetCheckEnabled(CheckBox113, Button162, _violinPlot.Legend.GLab(1).CustomFont)
-        SetCheckEnabled(CheckBox93, TextBox1, _violinPlot.Legend.GLab(1).CustomLabel)
-        SetCheckEnabled(CheckBox10, Button15, _violinPlot.Legend.GLab(1).CustomLayout)
-        SetCheckEnabled(CheckBox8, Panel62, _violinPlot.Legend.GLab(1).CustomSize)
+        SetCheckEnabled(CheckBox113, Button162, _violinPlot.Legend.GroupLabels(1).CustomFont)
+        SetCheckEnabled(CheckBox93, TextBox1, _violinPlot.Legend.GroupLabels(1).CustomLabel)
+        SetCheckEnabled(CheckBox10, Button15, _violinPlot.Legend.GroupLabels(1).CustomLayout)
+        SetCheckEnabled(CheckBox8, Panel62, _violinPlot.Legend.GroupLabels(1).CustomSize)
 
         SetCheckEnabled(ShowOutliersCheckBox, ChartPanel, _violinPlot.LegendBP.Lab(1).ShowByGroups)
         SetCheckEnabled(UseLogScaleCheckBox, SearchTextBox, _violinPlot.LegendBP.Lab(1).CustomLabel)
@@ -1061,19 +1061,19 @@ Partial Public NotInheritable Class ViolinPlotFrm
         SetCheckEnabled(ShowGridCheckBox, BinCountSpinBox, _violinPlot.LegendBP.Lab(1).ShowVertSpace)
         SetCheckEnabled(ShowMeanCheckBox, FooterPanel, _violinPlot.LegendBP.Lab(1).CustomTitle)
 
-        SetCheckEnabled(CheckBoxSlot43, ButtonSlot37, _violinPlot.Legend.TLab(1).CustomFont)
-        SetCheckEnabled(CheckBoxSlot42, ButtonSlot36, _violinPlot.Legend.TLab(1).CustomLayout)
-        SetCheckEnabled(CheckBoxSlot41, SpinBoxSlot35, _violinPlot.Legend.TLab(1).CustomWidth)
-        SetCheckEnabled(CheckBoxSlot40, SpinBoxSlot34, _violinPlot.Legend.TLab(1).CustomLength)
+        SetCheckEnabled(CheckBoxSlot43, ButtonSlot37, _violinPlot.Legend.TextLabels(1).CustomFont)
+        SetCheckEnabled(CheckBoxSlot42, ButtonSlot36, _violinPlot.Legend.TextLabels(1).CustomLayout)
+        SetCheckEnabled(CheckBoxSlot41, SpinBoxSlot35, _violinPlot.Legend.TextLabels(1).CustomWidth)
+        SetCheckEnabled(CheckBoxSlot40, SpinBoxSlot34, _violinPlot.Legend.TextLabels(1).CustomLength)
 
-        SetCheckEnabled(CheckBox06, Button202, _violinPlot.Legend.VLab(1).CustomFont)
-        SetCheckEnabled(CheckBox05, Button19, _violinPlot.Legend.VLab(1).CustomLayout)
-        SetCheckEnabled(CheckBox04, SpinBox5, _violinPlot.Legend.VLab(1).CustomWidth)
-        SetCheckEnabled(CheckBox03, SpinBox45, _violinPlot.Legend.VLab(1).CustomLength)
+        SetCheckEnabled(CheckBox06, Button202, _violinPlot.Legend.ValueLabels2(1).CustomFont)
+        SetCheckEnabled(CheckBox05, Button19, _violinPlot.Legend.ValueLabels2(1).CustomLayout)
+        SetCheckEnabled(CheckBox04, SpinBox5, _violinPlot.Legend.ValueLabels2(1).CustomWidth)
+        SetCheckEnabled(CheckBox03, SpinBox45, _violinPlot.Legend.ValueLabels2(1).CustomLength)
 
-        SetCheckEnabled(CheckBox123, Button022, _violinPlot.Legend.SLab(1).CustomFont)
-        SetCheckEnabled(CheckBox112, Button01, _violinPlot.Legend.SLab(1).CustomLayout)
-        SetCheckEnabled(CheckBox102, Panel04, _violinPlot.Legend.SLab(1).CustomSize)
+        SetCheckEnabled(CheckBox123, Button022, _violinPlot.Legend.SymbolLabels(1).CustomFont)
+        SetCheckEnabled(CheckBox112, Button01, _violinPlot.Legend.SymbolLabels(1).CustomLayout)
+        SetCheckEnabled(CheckBox102, Panel04, _violinPlot.Legend.SymbolLabels(1).CustomSize)
 
         ' Margin arrays are read by position 0 to 3, each into its own spin box.
         SetSpinBoxValue(SpinBox442, _violinPlot.Legend.MarginInside(0))

@@ -59,37 +59,37 @@ Partial Public NotInheritable Class ViolinPlotFrm
             ' Paired step numbers reset the same field. Here both 18 and 19 reset the first group
             ' legend label, GLab(0).
             Case 18, 19
-                _violinPlot.Legend.GLab(0).TxT = CType(TextLineParms.Clone(), TextLineStructure)
+                _violinPlot.Legend.GroupLabels(0).TxT = CType(TextLineParms.Clone(), TextLineStructure)
 
             Case 20, 21
                 ' List row k maps to GroupOrder(k + 1), so row 2 resets GLab(GroupOrder(3)). Entry
                 ' 0 of GroupOrder is never reached from here. The first label is handled by steps
                 ' 18 and 19.
-                _violinPlot.Legend.GLab(_violinPlot.Legend.GroupOrder(GetCheckList1().SelectedIndex + 1)).TxT = CType(TextLineParms.Clone(), TextLineStructure)
+                _violinPlot.Legend.GroupLabels(_violinPlot.Legend.GroupOrder(GetCheckList1().SelectedIndex + 1)).TxT = CType(TextLineParms.Clone(), TextLineStructure)
 
             Case 22, 24
-                _violinPlot.Legend.TLab(0).TxT = CType(TextLineParms.Clone(), TextLineStructure)
+                _violinPlot.Legend.TextLabels(0).TxT = CType(TextLineParms.Clone(), TextLineStructure)
 
             Case 23, 25
                 ' The selected row goes through _tLabIndexMap before indexing TLab. Row 0 resets
                 ' TLab(_tLabIndexMap(1)), not TLab(1). The map must have an entry for every row
                 ' the list can show.
-                _violinPlot.Legend.TLab(_tLabIndexMap(GetCheckedListBoxSlot24().SelectedIndex + 1)).TxT = CType(TextLineParms.Clone(), TextLineStructure)
+                _violinPlot.Legend.TextLabels(_tLabIndexMap(GetCheckedListBoxSlot24().SelectedIndex + 1)).TxT = CType(TextLineParms.Clone(), TextLineStructure)
 
             Case 26, 28
-                _violinPlot.Legend.VLab(0).TxT = CType(TextLineParms.Clone(), TextLineStructure)
+                _violinPlot.Legend.ValueLabels2(0).TxT = CType(TextLineParms.Clone(), TextLineStructure)
 
             Case 27, 29
                 ' VLab is indexed the same way, through _vLabIndexMap with the row offset by one.
-                _violinPlot.Legend.VLab(_vLabIndexMap(GetCheckedList01().SelectedIndex + 1)).TxT = CType(TextLineParms.Clone(), TextLineStructure)
+                _violinPlot.Legend.ValueLabels2(_vLabIndexMap(GetCheckedList01().SelectedIndex + 1)).TxT = CType(TextLineParms.Clone(), TextLineStructure)
 
             Case 30, 32
-                _violinPlot.Legend.SLab(0).TxT = CType(TextLineParms.Clone(), TextLineStructure)
+                _violinPlot.Legend.SymbolLabels(0).TxT = CType(TextLineParms.Clone(), TextLineStructure)
 
             Case 31, 33
                 ' This case indexes SLab with the row plus one and no map, so row 3 resets
                 ' SLab(4). The Title case for SLab, steps 41 and 42, goes through _sLabIndexMap.
-                _violinPlot.Legend.SLab(GetCheckedListBox01().SelectedIndex + 1).TxT = CType(TextLineParms.Clone(), TextLineStructure)
+                _violinPlot.Legend.SymbolLabels(GetCheckedListBox01().SelectedIndex + 1).TxT = CType(TextLineParms.Clone(), TextLineStructure)
 
             Case 34
                 _violinPlot.Legend.Label2 = CType(TextLineParms.Clone(), TextLineStructure)
@@ -97,17 +97,17 @@ Partial Public NotInheritable Class ViolinPlotFrm
             Case 35, 36
                 ' This resets the Title of the group label, not its TxT. The selected row is
                 ' mapped through GroupOrder as in steps 20 and 21.
-                _violinPlot.Legend.GLab(_violinPlot.Legend.GroupOrder(GetCheckList1().SelectedIndex + 1)).Title =
+                _violinPlot.Legend.GroupLabels(_violinPlot.Legend.GroupOrder(GetCheckList1().SelectedIndex + 1)).Title =
                                     CType(TextLineParms.Clone(), TextLineStructure)
 
             Case 37, 38
-                _violinPlot.Legend.TLab(_tLabIndexMap(GetCheckedListBoxSlot24().SelectedIndex + 1)).Title = CType(TextLineParms.Clone(), TextLineStructure)
+                _violinPlot.Legend.TextLabels(_tLabIndexMap(GetCheckedListBoxSlot24().SelectedIndex + 1)).Title = CType(TextLineParms.Clone(), TextLineStructure)
 
             Case 39, 40
-                _violinPlot.Legend.VLab(_vLabIndexMap(GetCheckedList01().SelectedIndex + 1)).Title = CType(TextLineParms.Clone(), TextLineStructure)
+                _violinPlot.Legend.ValueLabels2(_vLabIndexMap(GetCheckedList01().SelectedIndex + 1)).Title = CType(TextLineParms.Clone(), TextLineStructure)
 
             Case 41, 42
-                _violinPlot.Legend.SLab(_sLabIndexMap(GetCheckedListBox01().SelectedIndex + 1)).Title = CType(TextLineParms.Clone(), TextLineStructure)
+                _violinPlot.Legend.SymbolLabels(_sLabIndexMap(GetCheckedListBox01().SelectedIndex + 1)).Title = CType(TextLineParms.Clone(), TextLineStructure)
 
             Case 43
                 ' Steps 43 to 45, 48 and 49 take a single fill from FillParms. The other fill

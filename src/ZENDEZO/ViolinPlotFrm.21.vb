@@ -287,7 +287,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
             _vLabIndexMap(icount) = i
 
             'test to see if it is on the legend
-            If _violinPlot.Legend.VLab(i).Show = 0 Then
+            If _violinPlot.Legend.ValueLabels2(i).Show = 0 Then
                Add_iB = False
             Else
                Add_iB = True
@@ -306,13 +306,13 @@ Partial Public NotInheritable Class ViolinPlotFrm
          _vLabIndexMap(icount) = i2
 
          'test to see if it is on the legend
-         If _violinPlot.Legend.VLab(i2).Show = 0 Then
+         If _violinPlot.Legend.ValueLabels2(i2).Show = 0 Then
             Add_iB = False
          Else
             Add_iB = True
          End If
 
-         Dim ICE As Integer = GetCheckedList01().Items.Add(_violinPlot.Legend.VLab(i2).RefLineLabel, Add_iB)
+         Dim ICE As Integer = GetCheckedList01().Items.Add(_violinPlot.Legend.ValueLabels2(i2).RefLineLabel, Add_iB)
       Next i2
 
       ' An empty list is left with no selection.
@@ -352,7 +352,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
       For j As Integer = 1 To _violinPlot.Legend.NumGLab
          Dim sItem As String = sPrefix & _violinPlot.Legend.GroupOrder(j).ToString
          Dim Add_iB As Boolean = True
-         If _violinPlot.Legend.GLab(_violinPlot.Legend.GroupOrder(j)).Show = 0 Then
+         If _violinPlot.Legend.GroupLabels(_violinPlot.Legend.GroupOrder(j)).Show = 0 Then
             Add_iB = False
          End If
          Dim iCE As Integer = GetCheckList1().Items.Add(sItem, Add_iB)
@@ -395,7 +395,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
             _sLabIndexMap(icount) = i
 
             'test to see if it is on the legend
-            If _violinPlot.Legend.SLab(i).Show = 0 Then
+            If _violinPlot.Legend.SymbolLabels(i).Show = 0 Then
                Add_iB = False
             Else
                Add_iB = True

@@ -95,7 +95,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 _tLabIndexMap(ct) = 1
                 Dim SaveTextB As Boolean
                 ' Show = 0 leaves the row unchecked. Any other value checks it.
-                If _violinPlot.Legend.TLab(_tLabIndexMap(ct)).Show = 0 Then
+                If _violinPlot.Legend.TextLabels(_tLabIndexMap(ct)).Show = 0 Then
                     SaveTextB = False
                 Else
                     SaveTextB = True
@@ -113,7 +113,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 ct += 1
                 _tLabIndexMap(ct) = 2
                 Dim SaveTextB As Boolean
-                If _violinPlot.Legend.TLab(_tLabIndexMap(ct)).Show = 0 Then
+                If _violinPlot.Legend.TextLabels(_tLabIndexMap(ct)).Show = 0 Then
                     SaveTextB = False
                 Else
                     SaveTextB = True
@@ -134,7 +134,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 ct += 1
                 _tLabIndexMap(ct) = 3
                 Dim SaveTextB As Boolean
-                If _violinPlot.Legend.TLab(_tLabIndexMap(ct)).Show = 0 Then
+                If _violinPlot.Legend.TextLabels(_tLabIndexMap(ct)).Show = 0 Then
                     SaveTextB = False
                 Else
                     SaveTextB = True
@@ -151,7 +151,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 ct += 1
                 _tLabIndexMap(ct) = 4
                 Dim SaveTextB As Boolean
-                If _violinPlot.Legend.TLab(_tLabIndexMap(ct)).Show = 0 Then
+                If _violinPlot.Legend.TextLabels(_tLabIndexMap(ct)).Show = 0 Then
                     SaveTextB = False
                 Else
                     SaveTextB = True
@@ -166,7 +166,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 ct += 1
                 _tLabIndexMap(ct) = 1
                 Dim SaveTextB As Boolean
-                If _violinPlot.Legend.TLab(_tLabIndexMap(ct)).Show = 0 Then
+                If _violinPlot.Legend.TextLabels(_tLabIndexMap(ct)).Show = 0 Then
                     SaveTextB = False
                 Else
                     SaveTextB = True
@@ -183,7 +183,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 ct += 1
                 _tLabIndexMap(ct) = 2
                 Dim SaveTextB As Boolean
-                If _violinPlot.Legend.TLab(_tLabIndexMap(ct)).Show = 0 Then
+                If _violinPlot.Legend.TextLabels(_tLabIndexMap(ct)).Show = 0 Then
                     SaveTextB = False
                 Else
                     SaveTextB = True
@@ -204,7 +204,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 ct += 1
                 _tLabIndexMap(ct) = 3
                 Dim SaveTextB As Boolean
-                If _violinPlot.Legend.TLab(_tLabIndexMap(ct)).Show = 0 Then
+                If _violinPlot.Legend.TextLabels(_tLabIndexMap(ct)).Show = 0 Then
                     SaveTextB = False
                 Else
                     SaveTextB = True
@@ -221,7 +221,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 ct += 1
                 _tLabIndexMap(ct) = 4
                 Dim SaveTextB As Boolean
-                If _violinPlot.Legend.TLab(_tLabIndexMap(ct)).Show = 0 Then
+                If _violinPlot.Legend.TextLabels(_tLabIndexMap(ct)).Show = 0 Then
                     SaveTextB = False
                 Else
                     SaveTextB = True
@@ -238,7 +238,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 ct += 1
                 _tLabIndexMap(ct) = 5
                 Dim SaveTextB As Boolean
-                If _violinPlot.Legend.TLab(_tLabIndexMap(ct)).Show = 0 Then
+                If _violinPlot.Legend.TextLabels(_tLabIndexMap(ct)).Show = 0 Then
                     SaveTextB = False
                 Else
                     SaveTextB = True
@@ -259,7 +259,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 ct += 1
                 _tLabIndexMap(ct) = 6
                 Dim SaveTextB As Boolean
-                If _violinPlot.Legend.TLab(_tLabIndexMap(ct)).Show = 0 Then
+                If _violinPlot.Legend.TextLabels(_tLabIndexMap(ct)).Show = 0 Then
                     SaveTextB = False
                 Else
                     SaveTextB = True
@@ -276,7 +276,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 ct += 1
                 _tLabIndexMap(ct) = 7
                 Dim SaveTextB As Boolean
-                If _violinPlot.Legend.TLab(_tLabIndexMap(ct)).Show = 0 Then
+                If _violinPlot.Legend.TextLabels(_tLabIndexMap(ct)).Show = 0 Then
                     SaveTextB = False
                 Else
                     SaveTextB = True
@@ -288,7 +288,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 ct += 1
                 _tLabIndexMap(ct) = 8
                 Dim SaveTextB As Boolean
-                If _violinPlot.Legend.TLab(_tLabIndexMap(ct)).Show = 0 Then
+                If _violinPlot.Legend.TextLabels(_tLabIndexMap(ct)).Show = 0 Then
                     SaveTextB = False
                 Else
                     SaveTextB = True
@@ -394,7 +394,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
         ' Keeps one legend label per extra symbol reference. ReDim Preserve keeps the existing
         ' labels and gives SLab indices 0 to NumRefs.
         _violinPlot.Legend.NumSLab = _violinPlot.ExtraSymbols.NumRefs
-        ReDim Preserve _violinPlot.Legend.SLab(_violinPlot.ExtraSymbols.NumRefs)
+        ReDim Preserve _violinPlot.Legend.SymbolLabels(_violinPlot.ExtraSymbols.NumRefs)
         FillOtherSymbExtraSymbol(ct)
 
     End Sub

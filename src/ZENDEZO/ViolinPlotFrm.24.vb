@@ -17,17 +17,17 @@ Partial Public NotInheritable Class ViolinPlotFrm
 
         Dim I, J, K As Integer
         For I = 0 To _violinPlot.Legend.NumVLab
-            LegLab(I) = _violinPlot.Legend.VLab(I).Clone
+            LegLab(I) = _violinPlot.Legend.ValueLabels2(I).Clone
         Next
         'Legend VLab is reinitiated to erase the labels that are not in use.
         'Saves the labels into LegLab
         _violinPlot.Legend.NumVLab = _violinPlot.NumLines + _violinPlot.NumExtraLines
         ' NumVLab is the upper index, not a count. With NumLines = 2 and NumExtraLines = 3, VLab
         ' becomes 0..5 and the extra lines take slots 3, 4 and 5.
-        ReDim _violinPlot.Legend.VLab(_violinPlot.Legend.NumVLab)
+        ReDim _violinPlot.Legend.ValueLabels2(_violinPlot.Legend.NumVLab)
         'Redim sets the correct size
         For J = 0 To _violinPlot.NumLines
-            _violinPlot.Legend.VLab(J) = LegLab(J).Clone
+            _violinPlot.Legend.ValueLabels2(J) = LegLab(J).Clone
         Next J
         'labels that are in use are copied back.
         StopI = _violinPlot.NumLines
@@ -48,11 +48,11 @@ Partial Public NotInheritable Class ViolinPlotFrm
             If FoundIndex > 0 Then
                 ' Cloned so each new slot is separate from the saved copy, even when one old label
                 ' is reused twice.
-                _violinPlot.Legend.VLab(StopI) = LegLab(FoundIndex).Clone
+                _violinPlot.Legend.ValueLabels2(StopI) = LegLab(FoundIndex).Clone
                 'Labels that match a reference line are copied back
             Else
                 'Labels without a matching reference line are initialized
-                With _violinPlot.Legend.VLab(StopI)
+                With _violinPlot.Legend.ValueLabels2(StopI)
                     .TxT.SetText(1, SearchName)
                     .TxT.SetBold(1)
                     .Title.SetText(1, StringTable.ReadString(50523))

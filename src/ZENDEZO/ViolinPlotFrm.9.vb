@@ -16,7 +16,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
             Case CType(LabelComboBox, Control).Name
                 ' This edits the text of the label selected in GroupCheckedListBox, found through
                 ' the same map its check events use.
-                _violinPlot.Legend.TLab(_tLabIndexMap(GroupCheckedListBox.SelectedIndex + 1)).TxT.Text = CType(LabelComboBox, Control).Text
+                _violinPlot.Legend.TextLabels(_tLabIndexMap(GroupCheckedListBox.SelectedIndex + 1)).TxT.Text = CType(LabelComboBox, Control).Text
             Case CType(GetComboBoxNc8, Control).Name
                 _violinPlot.Axis(0).Label.Text = CType(GetComboBoxNc8, Control).Text
             Case CType(GetComboBoxNCSlot25, Control).Name
@@ -141,10 +141,10 @@ Partial Public NotInheritable Class ViolinPlotFrm
                     If eventArgs.NewValue = Windows.Forms.CheckState.Unchecked Then
                         ' GroupOrder maps the list position to the group label. Groups may be
                         ' listed in a different order from GLab.
-                        .Legend.GLab(.Legend.GroupOrder(eventArgs.Index + 1)).Show = 0
+                        .Legend.GroupLabels(.Legend.GroupOrder(eventArgs.Index + 1)).Show = 0
                         CType(GetPanel4, Control).Enabled = False
                     Else
-                        .Legend.GLab(.Legend.GroupOrder(eventArgs.Index + 1)).Show = 1
+                        .Legend.GroupLabels(.Legend.GroupOrder(eventArgs.Index + 1)).Show = 1
                         CType(GetPanel4, Control).Enabled = True
                     End If
                 End With
@@ -172,11 +172,11 @@ Partial Public NotInheritable Class ViolinPlotFrm
                     Dim Index As Integer = _tLabIndexMap(eventArgs.Index + 1)
                     If Index <= _violinPlot.Legend.NumTLab And Index > 0 Then
                         If eventArgs.NewValue = Windows.Forms.CheckState.Unchecked Then
-                            .TLab(Index).Show = 0
+                            .TextLabels(Index).Show = 0
                             CType(GetPanelSlot25, Control).Enabled = False
                             CType(GetPanelSlot15, Control).Enabled = False
                         Else
-                            .TLab(Index).Show = 1
+                            .TextLabels(Index).Show = 1
                             CType(GetPanelSlot25, Control).Enabled = True
                             CType(GetPanelSlot15, Control).Enabled = True
                         End If
@@ -188,10 +188,10 @@ Partial Public NotInheritable Class ViolinPlotFrm
                     Dim Index As Integer = _vLabIndexMap(eventArgs.Index + 1)
                     If Index <= _violinPlot.Legend.NumVLab And Index > 0 Then
                         If eventArgs.NewValue = Windows.Forms.CheckState.Unchecked Then
-                            .VLab(Index).Show = 0
+                            .ValueLabels2(Index).Show = 0
                             CType(GetPanel73, Control).Enabled = False
                         Else
-                            .VLab(Index).Show = 1
+                            .ValueLabels2(Index).Show = 1
                             CType(GetPanel73, Control).Enabled = True
                         End If
                         Call RunPlotWorker()
@@ -202,10 +202,10 @@ Partial Public NotInheritable Class ViolinPlotFrm
                     Dim Index As Integer = _sLabIndexMap(eventArgs.Index + 1)
                     If Index <= _violinPlot.Legend.NumSLab And Index > 0 Then
                         If eventArgs.NewValue = Windows.Forms.CheckState.Unchecked Then
-                            .SLab(Index).Show = 0
+                            .SymbolLabels(Index).Show = 0
                             CType(GetPanel022, Control).Enabled = False
                         Else
-                            .SLab(Index).Show = 1
+                            .SymbolLabels(Index).Show = 1
                             CType(GetPanel022, Control).Enabled = True
                         End If
                         Call RunPlotWorker()
