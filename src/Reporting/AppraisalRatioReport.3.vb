@@ -19,7 +19,7 @@ Partial Friend NotInheritable Class AppraisalRatioReport
         ' Non-Ratios kinds get a second panel object and a third help line. Ratios keeps the
         ' single empty entry declared above.
         If RatioKind <> Enums._RatioType.Ratios Then
-            helpLines = {Nothing, Nothing, StringTable.GetString(1380530)}
+            helpLines = {Nothing, Nothing, StringTable.ReadString(1380530)}
             objIndex = {161, 162}
         Else
             objIndex = {161}
@@ -39,7 +39,7 @@ Partial Friend NotInheritable Class AppraisalRatioReport
     ''' </summary>
     Private Sub BuildReport()
 
-        StyleMapper.AppendLine(Me.ParentPanel.RichTextBox_Notes, StringTable.GetString(824048))
+        StyleMapper.AppendLine(Me.ParentPanel.RichTextBox_Notes, StringTable.ReadString(824048))
 
         If Me._showHeader Then
             Me.FileName = ""
@@ -47,8 +47,8 @@ Partial Friend NotInheritable Class AppraisalRatioReport
             ' when the header is shown.
             Me.OutputPath = ProcDataHelpers.GetVarDisplayName(Me.FactorList(1), Me.Marker, 0)
         Else
-            Me.FileName = StringTable.GetString(822335)
-            Me.OutputPath = StringTable.GetString(374969)
+            Me.FileName = StringTable.ReadString(822335)
+            Me.OutputPath = StringTable.ReadString(374969)
         End If
 
         If Chunk <> 0 Then WriteSummaryTable()
@@ -71,7 +71,7 @@ Partial Friend NotInheritable Class AppraisalRatioReport
 
             'Fourth argument is ending offset, fifth argument is number of blank lines 
             'to insert at end.
-            Me.Title = StringTable.GetString(1380559)
+            Me.Title = StringTable.ReadString(1380559)
 
             AutoReportModule.SyncState(Me.Hits, Me.Title, _
                                         123, 122, 7, Me.Names, Me.Cluster, Me.ColumnLabels, _
@@ -87,13 +87,13 @@ Partial Friend NotInheritable Class AppraisalRatioReport
             'Fourth argument is ending offset, fifth argument is number of blank lines 
             'to insert at end.
             If Me.Misses = 1 Then
-                Me.Title = StringTable.GetString(131610)
+                Me.Title = StringTable.ReadString(131610)
             Else
-                Me.Title = StringTable.GetString(306785)
+                Me.Title = StringTable.ReadString(306785)
             End If
 
             AutoReportModule.SyncState(Me.Misses, _
-            StringTable.GetString(1380612) & Me.Title, _
+            StringTable.ReadString(1380612) & Me.Title, _
                         101, 118, 9, Me.Headers, Me.Cluster, Me.ColumnLabels, _
                         Me.Rulers, Me.Sections, Me._outputState)
 
@@ -125,7 +125,7 @@ Partial Friend NotInheritable Class AppraisalRatioReport
 
             'Fourth argument is ending offset, fifth argument is number of blank lines 
             'to insert at end.
-            AutoReportModule.SyncState(Me.Draws, StringTable.GetString(1380677), _
+            AutoReportModule.SyncState(Me.Draws, StringTable.ReadString(1380677), _
                        4, 4, 9, Me.Keys, Me.Cluster, Me.ColumnLabels, _
                        Me.Rulers, Me.Sections, Me._outputState)
 
@@ -142,7 +142,7 @@ Partial Friend NotInheritable Class AppraisalRatioReport
                 Me._outputState.FirstSectionTitle = 1
                 'Fourth argument is ending offset, fifth argument is number of blank lines 
                 'to insert at end.
-                AutoReportModule.SyncState(Me.Passes, StringTable.GetString(1380754), _
+                AutoReportModule.SyncState(Me.Passes, StringTable.ReadString(1380754), _
                            4, 4, 9, Me.Footers, Me.Cluster, Me.ColumnLabels, _
                            Me.Rulers, Me.Sections, Me._outputState)
 
@@ -155,7 +155,7 @@ Partial Friend NotInheritable Class AppraisalRatioReport
                 Me._outputState.FirstSectionTitle = 1
                 'Fourth argument is ending offset, fifth argument is number of blank lines 
                 'to insert at end.
-                AutoReportModule.SyncState(Me.Failures, StringTable.GetString(1380823), _
+                AutoReportModule.SyncState(Me.Failures, StringTable.ReadString(1380823), _
                            4, 4, 9, Me.Units, Me.Cluster, Me.ColumnLabels, _
                            Me.Rulers, Me.Sections, Me._outputState)
             End If
@@ -167,7 +167,7 @@ Partial Friend NotInheritable Class AppraisalRatioReport
                 Me._outputState.FirstSectionTitle = 1
                 'Fourth argument is ending offset, fifth argument is number of blank lines 
                 'to insert at end.
-                AutoReportModule.SyncState(Me.Successes, StringTable.GetString(1380890), _
+                AutoReportModule.SyncState(Me.Successes, StringTable.ReadString(1380890), _
                            4, 4, 9, Me.Tags, Me.Cluster, Me.ColumnLabels, _
                            Me.Rulers, Me.Sections, Me._outputState)
             End If

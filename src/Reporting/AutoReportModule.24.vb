@@ -84,7 +84,7 @@ Partial Module AutoReportModule
                 targetTwips = CInt(lineWidth * 1440)
         End Select
 
-        fillChar = StringTable.GetString(525878)
+        fillChar = StringTable.ReadString(525878)
         fillText = fillChar
 
         Dim measured, segment As Integer
@@ -136,7 +136,7 @@ Partial Module AutoReportModule
 
         ' This call also leaves fillText plus the suffix string as the last line's text, at ruler
         ' size.
-        measured = MeasureLineWidth(fillText & StringTable.GetString(280206), rulerSize)
+        measured = MeasureLineWidth(fillText & StringTable.ReadString(280206), rulerSize)
 
         GlobalSettings.CurrentSheetFormat.Anchored += 1
         GlobalSettings.CurrentSheetFormat.LinePosition = 0
@@ -274,8 +274,8 @@ Partial Module AutoReportModule
         myFontSmall = New Font(GlobalSettings.CurrentTextLine.Font.FontName, CSng(GlobalSettings.TextLineIndex), FontStyle.Regular)
 
         Dim width As Double, Newwidth As Double
-        width = g.MeasureString(StringTable.GetString(306732), myFontLarge).Height
-        Newwidth = g.MeasureString(StringTable.GetString(306732), myFontSmall).Height
+        width = g.MeasureString(StringTable.ReadString(306732), myFontLarge).Height
+        Newwidth = g.MeasureString(StringTable.ReadString(306732), myFontSmall).Height
 
         ' Scales point by the ratio of the sample string's height at TextLineIndex size to its
         ' height at the current size, rounded up. Example: heights of 15 and 20 with point 10 give
@@ -294,8 +294,8 @@ Partial Module AutoReportModule
         myFontSmall = New Font(GlobalSettings.CurrentTextLine.Font.FontName, CSng(GlobalSettings.TextLineIndex), FontStyle.Regular)
 
         Dim width As Double, Newwidth As Double
-        width = g.MeasureString(StringTable.GetString(306732), myFontLarge).Height
-        Newwidth = g.MeasureString(StringTable.GetString(306732), myFontSmall).Height
+        width = g.MeasureString(StringTable.ReadString(306732), myFontLarge).Height
+        Newwidth = g.MeasureString(StringTable.ReadString(306732), myFontSmall).Height
 
         ' Same computation as CalculateFontHeightRatio.
         Return CInt(Ceiling(point * Newwidth / width))
@@ -306,11 +306,11 @@ Partial Module AutoReportModule
 
         Dim wstArrayCop(0) As String
         Dim column As Integer
-        Dim count As Integer = SeriesModule.SplitByAnyChar(wstArray, StringTable.GetString(244243), wstArrayCop)
+        Dim count As Integer = SeriesModule.SplitByAnyChar(wstArray, StringTable.ReadString(244243), wstArrayCop)
         column = contentsLength
         If count >= 1 Then
             Dim wstParts(0) As String
-            Dim partCount As Integer = SeriesModule.SplitByAnyChar(wstArrayCop(2), StringTable.GetString(37484), wstParts)
+            Dim partCount As Integer = SeriesModule.SplitByAnyChar(wstArrayCop(2), StringTable.ReadString(37484), wstParts)
             ' A single number n is a width counted from contentsLength. Example: column 3 with 2
             ' gives columns 3 to 4. Two numbers are an explicit begin and end.
             If partCount = 1 Then
@@ -353,7 +353,7 @@ Partial Module AutoReportModule
 
                 ExtractTag(entry, wSt, False, False)
 
-                If ContainsTag(wSt, StringTable.GetString(532859)) = True Then
+                If ContainsTag(wSt, StringTable.ReadString(532859)) = True Then
 
                     'Obtain the starting and ending column of this cell
                     ParseColumnSpan(wSt, currentposition, iFirstOfGroup, lLastOfGroup, maxEnd)
@@ -456,11 +456,11 @@ Partial Module AutoReportModule
 
                     ExtractTag(entry, wST, False, False)
 
-                    If ContainsTag(wST, StringTable.GetString(532859)) = True Then
+                    If ContainsTag(wST, StringTable.ReadString(532859)) = True Then
 
-                        If ContainsTag(wST, StringTable.GetString(532868)) = False Then
+                        If ContainsTag(wST, StringTable.ReadString(532868)) = False Then
 
-                            If ContainsTag(wST, StringTable.GetString(533362)) = False Then
+                            If ContainsTag(wST, StringTable.ReadString(533362)) = False Then
 
                                 ' Only spanned titles carrying neither of the two tags checked
                                 ' above are moved.
@@ -495,11 +495,11 @@ Partial Module AutoReportModule
 
                                 End While
 
-                                titleArray(current, column) = StringTable.GetString(244246) & wST & StringTable.GetString(533375)
+                                titleArray(current, column) = StringTable.ReadString(244246) & wST & StringTable.ReadString(533375)
                                 ' In the copy above, the span tag is swapped for the
                                 ' StringTable.GetString(532868) tag. The check on the next row up
                                 ' then skips it, so a title is never processed twice.
-                                titleArray(current - 1, column) = StringTable.GetString(244246) & ListSamples.ReplaceIgnoreCase(wST, StringTable.GetString(532859), StringTable.GetString(532868)) & StringTable.GetString(244249) & entry
+                                titleArray(current - 1, column) = StringTable.ReadString(244246) & ListSamples.ReplaceIgnoreCase(wST, StringTable.ReadString(532859), StringTable.ReadString(532868)) & StringTable.ReadString(244249) & entry
 
                                 wStart = iFirst
                                 [wEnd] = lLastorfirst
@@ -514,7 +514,7 @@ Partial Module AutoReportModule
 
                                             ExtractTag(entry, wST, False, False)
 
-                                            If ContainsTag(wST, StringTable.GetString(532859)) = True Then
+                                            If ContainsTag(wST, StringTable.ReadString(532859)) = True Then
 
                                                 columnUpdateFlag = True
 

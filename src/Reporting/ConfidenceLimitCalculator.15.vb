@@ -27,8 +27,8 @@ Namespace Reporting
                     ModelState.N = ModelState.NumRow
                     ReDim _sampleRecords(ModelState.N)
                     ReDim _factorLabels(PlotSettings.NumGroups)
-                    _factorLabels(1) = StringTable.GetString(828391)
-                    _factorLabels(2) = StringTable.GetString(622431)
+                    _factorLabels(1) = StringTable.ReadString(828391)
+                    _factorLabels(2) = StringTable.ReadString(622431)
                     For _columnIndex = 1 To ModelState.N
                         With _sampleRecords(_columnIndex)
                             .Number = If(_columnIndex <= ModelState.NumEntries, 1, 2)
@@ -50,7 +50,7 @@ Namespace Reporting
                     ModelState.N = ModelState.NumEntries + 1
                     ReDim _sampleRecords(ModelState.N)
                     ReDim _factorLabels(PlotSettings.NumGroups)
-                    _factorLabels(PlotSettings.NumGroups) = StringTable.GetString(622431)
+                    _factorLabels(PlotSettings.NumGroups) = StringTable.ReadString(622431)
                     _marginLeft = 0
                     ' The outer loop over groups lists the rows group by group, whatever their
                     ' order in _rows. _marginLeft is the running output position here.
@@ -81,7 +81,7 @@ Namespace Reporting
                     With _sampleRecords(_marginLeft)
                         ' The pooled row gets its own group, one past the last real group.
                         .Number = ModelState.NumColumns + 1
-                        .Label = StringTable.GetString(525888)
+                        .Label = StringTable.ReadString(525888)
                         .Buffer = ModelState.N - _marginLeft + 1
                         .Reserve = _rows(ModelState.NumEntries + ModelState.NumColumns + 1).Estimates(1).Value
                         .Scale = _rows(ModelState.NumEntries + ModelState.NumColumns + 1).Estimates(1).Lower
@@ -106,7 +106,7 @@ Namespace Reporting
             ReDim Values(ForestData.NumRows)
             For I As Integer = 1 To ForestData.NumRows
                 ForestData.RowNo(I) = I
-                ForestData.RowLabIn(I) = StringTable.GetString(149689) & CStr(I)
+                ForestData.RowLabIn(I) = StringTable.ReadString(149689) & CStr(I)
                 Values(I) = CDbl(PlotFormFactory.GenerateRandomValue(0, 1, False))
             Next I
 
@@ -119,43 +119,43 @@ Namespace Reporting
             ReDim Data.SPL.Grp1Name(ModelState.NumColumns + 1)
             If (Data.SPL.NumGrp2s = 1) Then
                 For J As Integer = 1 To ModelState.NumColumns
-                    Data.SPL.Grp1Name(J) = StringTable.GetString(1219656) & J.ToString
+                    Data.SPL.Grp1Name(J) = StringTable.ReadString(1219656) & J.ToString
                 Next
-                Data.SPL.Grp1Name(ModelState.NumColumns + 1) = StringTable.GetString(181901)
+                Data.SPL.Grp1Name(ModelState.NumColumns + 1) = StringTable.ReadString(181901)
             Else
                 For J As Integer = 1 To ModelState.NumColumns
-                    Data.SPL.Grp1Name(J) = StringTable.GetString(62041) & J.ToString
+                    Data.SPL.Grp1Name(J) = StringTable.ReadString(62041) & J.ToString
                 Next
-                Data.SPL.Grp1Name(ModelState.NumColumns + 1) = StringTable.GetString(181901)
+                Data.SPL.Grp1Name(ModelState.NumColumns + 1) = StringTable.ReadString(181901)
             End If
 
             Select Case _forestSubType
                 Case _ForestSubType.Means
-                    SPInParms.Labels.LabelY = StringTable.GetString(9252)
+                    SPInParms.Labels.LabelY = StringTable.ReadString(9252)
                 Case _ForestSubType.HazardRatios
-                    SPInParms.Labels.LabelY = StringTable.GetString(1153865)
+                    SPInParms.Labels.LabelY = StringTable.ReadString(1153865)
                 Case _ForestSubType.PropsOR
-                    SPInParms.Labels.LabelY = StringTable.GetString(247848)
+                    SPInParms.Labels.LabelY = StringTable.ReadString(247848)
                 Case _ForestSubType.PropsRD
-                    SPInParms.Labels.LabelY = StringTable.GetString(1216960)
+                    SPInParms.Labels.LabelY = StringTable.ReadString(1216960)
                 Case Else
-                    SPInParms.Labels.LabelY = StringTable.GetString(1216939)
+                    SPInParms.Labels.LabelY = StringTable.ReadString(1216939)
             End Select
 
             If (ModelState.NumFactors > 0) Then
                 SPInParms.Labels.LabelX = ProcDataHelpers.GetVarDisplayName(ModelState.Factor(ModelState.NumFactors), ModelState.NoLevels, 0)
             Else
-                SPInParms.Labels.LabelX = StringTable.GetString(1219656)
+                SPInParms.Labels.LabelX = StringTable.ReadString(1219656)
             End If
 
             If (ModelState.NumColumns > 1) Then
                 SPInParms.Labels.GroupLabel = ProcDataHelpers.GetVarDisplayName(ModelState.Factor(ModelState.GrpFactors), ModelState.NoLevels, 0)
             Else
-                SPInParms.Labels.GroupLabel = StringTable.GetString(1219656)
+                SPInParms.Labels.GroupLabel = StringTable.ReadString(1219656)
             End If
 
             ' The title uses LabelY, so it must be built after the Select Case above.
-            SPInParms.Labels.LabelT = StringTable.GetString(1219667) & SPInParms.Labels.LabelY
+            SPInParms.Labels.LabelT = StringTable.ReadString(1219667) & SPInParms.Labels.LabelY
 
             ReDim Data.XYData(Data.SPL.NumRows)
             ReDim Ind(Data.SPL.NumRows)
@@ -205,14 +205,14 @@ Namespace Reporting
                     .Grp1Name(_startRow) = _factorLabels(_startRow)
                 Next
                 ReDim .Grp2Name(1)
-                .Grp2Name(1) = StringTable.GetString(1219698)
+                .Grp2Name(1) = StringTable.ReadString(1219698)
                 With M
                     ' This always writes to the first metafile slot. ReDim Preserve keeps the
                     ' earlier names, and the new name goes at the new last index.
                     .IdWmf = 1
                     .Wmf(.IdWmf).NumPlots += 1
                     ReDim Preserve .Wmf(.IdWmf).WmfName(.Wmf(.IdWmf).NumPlots)
-                    .Wmf(.IdWmf).WmfName(.Wmf(.IdWmf).NumPlots) = PathHelper.CombinePath(StringTable.GetString(1219705), StringTable.GetString(565155))
+                    .Wmf(.IdWmf).WmfName(.Wmf(.IdWmf).NumPlots) = PathHelper.CombinePath(StringTable.ReadString(1219705), StringTable.ReadString(565155))
                 End With
                 ' This reads back the name that was just added.
                 .MetaFileName = M.Wmf(M.IdWmf).WmfName(M.Wmf(M.IdWmf).NumPlots)

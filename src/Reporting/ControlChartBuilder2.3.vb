@@ -50,9 +50,9 @@ Namespace Reporting
                   If (_parameters.CalcRows.RowKeepMethod = 0) Then
                      ' For rows 1 to 25 the title is string 1018398, then 1, then string 946523,
                      ' then 25. A nonzero RowKeepMethod also appends _designCode.
-                     _chartTitle = StringTable.GetString(1018398) + CStr(_parameters.ChartRows.First) + StringTable.GetString(946523) + CStr(_parameters.ChartRows.Last)
+                     _chartTitle = StringTable.ReadString(1018398) + CStr(_parameters.ChartRows.First) + StringTable.ReadString(946523) + CStr(_parameters.ChartRows.Last)
                   Else
-                     _chartTitle = StringTable.GetString(1018398) + CStr(_parameters.ChartRows.First) + StringTable.GetString(946523) + CStr(_parameters.ChartRows.Last) + _designCode
+                     _chartTitle = StringTable.ReadString(1018398) + CStr(_parameters.ChartRows.First) + StringTable.ReadString(946523) + CStr(_parameters.ChartRows.Last) + _designCode
                   End If
                Else
                   _chartTitle = _designCode
@@ -75,12 +75,12 @@ Namespace Reporting
                If (_parameters.InputType = 1) Then
                   If (_parameters.CalcRows.RowKeepMethod = 0) Then
                      ' This title logic repeats the mode 2 block below, so keep the two in step.
-                     _currentTitle = StringTable.GetString(1018398) + CStr(_parameters.CalcRows.rFirst(_bandCount)) + StringTable.GetString(946523) + CStr(_parameters.CalcRows.RLast(_bandCount))
+                     _currentTitle = StringTable.ReadString(1018398) + CStr(_parameters.CalcRows.rFirst(_bandCount)) + StringTable.ReadString(946523) + CStr(_parameters.CalcRows.RLast(_bandCount))
                   Else
-                     _currentTitle = StringTable.GetString(1018398) + CStr(_parameters.CalcRows.rFirst(_bandCount)) + StringTable.GetString(946523) + CStr(_parameters.CalcRows.RLast(_bandCount)) + _designCode
+                     _currentTitle = StringTable.ReadString(1018398) + CStr(_parameters.CalcRows.rFirst(_bandCount)) + StringTable.ReadString(946523) + CStr(_parameters.CalcRows.RLast(_bandCount)) + _designCode
                   End If
                ElseIf (_parameters.StageType = 1) Then
-                  _currentTitle = _designCode + StringTable.GetString(946955) + CStr(_bandCount)
+                  _currentTitle = _designCode + StringTable.ReadString(946955) + CStr(_bandCount)
                Else
                   _currentTitle = _designCode
                End If
@@ -97,12 +97,12 @@ Namespace Reporting
 
                If (_parameters.InputType = 1) Then
                   If (_parameters.CalcRows.RowKeepMethod = 0) Then
-                     _currentTitle = StringTable.GetString(1018398) + CStr(_parameters.CalcRows.rFirst(_bandCount)) + StringTable.GetString(946523) + CStr(_parameters.CalcRows.RLast(_bandCount))
+                     _currentTitle = StringTable.ReadString(1018398) + CStr(_parameters.CalcRows.rFirst(_bandCount)) + StringTable.ReadString(946523) + CStr(_parameters.CalcRows.RLast(_bandCount))
                   Else
-                     _currentTitle = StringTable.GetString(1018398) + CStr(_parameters.CalcRows.rFirst(_bandCount)) + StringTable.GetString(946523) + CStr(_parameters.CalcRows.RLast(_bandCount)) + _designCode
+                     _currentTitle = StringTable.ReadString(1018398) + CStr(_parameters.CalcRows.rFirst(_bandCount)) + StringTable.ReadString(946523) + CStr(_parameters.CalcRows.RLast(_bandCount)) + _designCode
                   End If
                ElseIf (_parameters.StageType = 1) Then
-                  _currentTitle = _designCode + StringTable.GetString(946955) + CStr(_bandCount)
+                  _currentTitle = _designCode + StringTable.ReadString(946955) + CStr(_bandCount)
                Else
                   _currentTitle = _designCode
                End If

@@ -52,10 +52,10 @@ Namespace Reporting
                         If (_headerWritten = 0) Then
                             _headerWritten = 1
 
-                            _titleText = StringTable.GetString(207229)
-                            _subtitleText = StringTable.GetString(834020)
+                            _titleText = StringTable.ReadString(207229)
+                            _subtitleText = StringTable.ReadString(834020)
 
-                            AutoReportModule.SetReportTitleOnly(StringTable.GetString(1226168), 0, _writerState)
+                            AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1226168), 0, _writerState)
 
                             h = ""
 
@@ -68,7 +68,7 @@ Namespace Reporting
                                     h = StringTable.GetString(733450)
                             End Select
 
-                            AutoReportModule.AppendFormattedNumber(StringTable.GetString(822198), 0, h, 0, _writerState, 1)
+                            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(822198), 0, h, 0, _writerState, 1)
 
                             Select Case _analysis.DepVarFormat
                                 Case 0
@@ -86,17 +86,17 @@ Namespace Reporting
                                     ca = StringTable.GetString(1225460)
                             End Select
 
-                            AutoReportModule.AppendFormattedNumber(StringTable.GetString(820188), 0, ca, 0, _writerState, 1)
+                            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(820188), 0, ca, 0, _writerState, 1)
 
                             ' Mode 1 uses a fixed footer label. Otherwise the selected factor's
                             ' display name is used when FactorIndex > 0, or a default label when
                             ' it is not.
                             If (Mode = 1) Then
-                                _footerText = StringTable.GetString(583595)
+                                _footerText = StringTable.ReadString(583595)
                             ElseIf (_analysis.FactorIndex > 0) Then
                                 ._footerText = ProcDataHelpers.GetVarDisplayName(_analysis.FactorTypes(_analysis.FactorIndex), _analysis.LabelFormat, 0)
                             Else
-                                _footerText = StringTable.GetString(525881)
+                                _footerText = StringTable.ReadString(525881)
                             End If
 
                             ' With a single group there is no group factor to name, so the header
@@ -104,24 +104,24 @@ Namespace Reporting
                             If (_analysis.GroupCount <= 1) Then
                                 _header = ""
                             Else
-                                ._header = StringTable.GetString(424612) & ProcDataHelpers.GetVarDisplayName(_analysis.FactorTypes(_analysis.GroupFactorIndex), _analysis.LabelFormat, 0) & StringTable.GetString(279562)
+                                ._header = StringTable.ReadString(424612) & ProcDataHelpers.GetVarDisplayName(_analysis.FactorTypes(_analysis.GroupFactorIndex), _analysis.LabelFormat, 0) & StringTable.ReadString(279562)
                             End If
 
-                            HB = StringTable.GetString(50523)
-                            FN = StringTable.GetString(294819)
-                            LS1 = StringTable.GetString(1226266)
-                            LS2 = StringTable.GetString(423047)
+                            HB = StringTable.ReadString(50523)
+                            FN = StringTable.ReadString(294819)
+                            LS1 = StringTable.ReadString(1226266)
+                            LS2 = StringTable.ReadString(423047)
 
-                            LS4 = StringTable.GetString(85551)
-                            LS = StringTable.GetString(85614)
-                            ZA = StringTable.GetString(982811) & _analysis.XColumns & StringTable.GetString(1226301)
+                            LS4 = StringTable.ReadString(85551)
+                            LS = StringTable.ReadString(85614)
+                            ZA = StringTable.ReadString(982811) & _analysis.XColumns & StringTable.ReadString(1226301)
 
-                            HB1 = StringTable.GetString(1219047)
-                            Z3a2 = StringTable.GetString(582292)
-                            Z3a3 = StringTable.GetString(1225500)
-                            Z3a5 = StringTable.GetString(1226318)
-                            Z3a4 = StringTable.GetString(294819)
-                            Z3a6 = StringTable.GetString(828110)
+                            HB1 = StringTable.ReadString(1219047)
+                            Z3a2 = StringTable.ReadString(582292)
+                            Z3a3 = StringTable.ReadString(1225500)
+                            Z3a5 = StringTable.ReadString(1226318)
+                            Z3a4 = StringTable.ReadString(294819)
+                            Z3a6 = StringTable.ReadString(828110)
 
                             ' Both heading lines give the column labels in the same order as the
                             ' AppendValues calls below. Keep them aligned when adding or moving a
@@ -137,13 +137,13 @@ Namespace Reporting
                                 ' several groups. In Mode 0 one of two headings is always written,
                                 ' depending on whether there is a single group.
                                 If (Mode = 1 And _analysis.GroupCount > 1) Then
-                                    AutoReportModule.WriteCell(StringTable.GetString(1217920), 0, _writerState, 1, True, True, "", StringTable.GetString(50523), 0)
+                                    AutoReportModule.WriteCell(StringTable.ReadString(1217920), 0, _writerState, 1, True, True, "", StringTable.ReadString(50523), 0)
                                 End If
                                 If (Mode = 0) Then
                                     If (_analysis.GroupCount = 1) Then
-                                        AutoReportModule.WriteCell(StringTable.GetString(622431), 0, _writerState, 1, True, True, "", StringTable.GetString(50523), 0)
+                                        AutoReportModule.WriteCell(StringTable.ReadString(622431), 0, _writerState, 1, True, True, "", StringTable.ReadString(50523), 0)
                                     Else
-                                        AutoReportModule.WriteCell(StringTable.GetString(1217920), 0, _writerState, 1, True, True, "", StringTable.GetString(50523), 0)
+                                        AutoReportModule.WriteCell(StringTable.ReadString(1217920), 0, _writerState, 1, True, True, "", StringTable.ReadString(50523), 0)
                                     End If
                                 End If
 
@@ -151,7 +151,7 @@ Namespace Reporting
                                 _rowValues(3) = ListSamples.FormatNumberValue(.Restraints(1).SE, _analysis.SEFormat)
                                 _rowValues(4) = ListSamples.FormatNumberValue(.Restraints(1).Lower, _analysis.ValueFormat)
                                 _rowValues(5) = ListSamples.FormatNumberValue(.Restraints(1).Upper, _analysis.ValueFormat)
-                                _rowValues(1) = StringTable.GetString(1219047)
+                                _rowValues(1) = StringTable.ReadString(1219047)
                                 ppb = -1.7E+308
 
                                 SS = -1.7E+308
@@ -173,7 +173,7 @@ Namespace Reporting
 
                                 AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), _analysis.ColumnFormat, _rowValues(3), _analysis.ColumnFormat, _rowValues(4), _analysis.ColumnFormat, _rowValues(5), _analysis.ColumnFormat, _rowValues(6), _analysis.ColumnFormat, _rowValues(7), _analysis.ColumnFormat, _rowValues(9), 0, _rowValues(10), 0, _writerState, "", 0)
 
-                                _rowValues(11) = StringTable.GetString(582292)
+                                _rowValues(11) = StringTable.ReadString(582292)
 
                                 With .Members(1).Summaries(1)
                                     _rowValues(12) = ListSamples.FormatNumberValue(.Phase, _analysis.ValueFormat)
@@ -189,7 +189,7 @@ Namespace Reporting
                                 ' Only the single-group Mode 0 layout writes this extra cell after
                                 ' the total rows.
                                 If (_analysis.GroupCount = 1 AndAlso Mode = 0) Then
-                                    AutoReportModule.WriteCell(StringTable.GetString(1225594), 0, _writerState, 1, True, True, "", StringTable.GetString(50523), 0)
+                                    AutoReportModule.WriteCell(StringTable.ReadString(1225594), 0, _writerState, 1, True, True, "", StringTable.ReadString(50523), 0)
                                 End If
                             End With
                         End If
@@ -208,7 +208,7 @@ Namespace Reporting
                                 ' group. _headerWritten2 limits it to once per group.
                                 If (_headerWritten2 = 0 And _analysis.GroupCount > 1) Then
                                     _headerWritten2 = 1
-                                    AutoReportModule.WriteCell(StringTable.GetString(424612) & _analysis.GroupNames(_rowIndex) & StringTable.GetString(279562), 0, _writerState, 1, True, True, "", StringTable.GetString(50523), 0)
+                                    AutoReportModule.WriteCell(StringTable.ReadString(424612) & _analysis.GroupNames(_rowIndex) & StringTable.ReadString(279562), 0, _writerState, 1, True, True, "", StringTable.ReadString(50523), 0)
                                 End If
                                 _rowValues(1) = .Description
                                 _rowValues(2) = ListSamples.FormatNumberValue(.Restraints(1).Value, _analysis.ValueFormat)
@@ -233,8 +233,8 @@ Namespace Reporting
                                 ' group totals kx8 (column 8) and kx9 (column 19). Column 9 is
                                 ' blanked so the per-cell count does not show.
                                 If (.Index = 1) Then
-                                    _rowValues(1) = StringTable.GetString(1225609)
-                                    _rowValues(11) = StringTable.GetString(1225632)
+                                    _rowValues(1) = StringTable.ReadString(1225609)
+                                    _rowValues(11) = StringTable.ReadString(1225632)
                                     _rowValues(12) = ListSamples.FormatNumberValue(.Restraints(2).Value, _analysis.ValueFormat)
 
                                     With .Members(1).Summaries(1)

@@ -338,35 +338,35 @@ Partial Friend NotInheritable Class FitReportWriter2
 		' the primary model's SectionCount and SectionList, so all plots share one section list.
 		If Fit2Mdls(NumOK).Wmf(1).NumPlots > 0 Then
 			_hypothesisType.FirstSectionTitle = 1
-			AutoReportModule.SyncState(Fit2Mdls(NumOK).Wmf(1).NumPlots, StringTable.GetString(1104949), 17, 18, 1, Fit2Mdls(NumOK).Wmf(1).WmfName, Fit2Mdls(NumOK).SectionCount, _cellTexts, Section2, Fit2Mdls(NumOK).SectionList, _hypothesisType)
+			AutoReportModule.SyncState(Fit2Mdls(NumOK).Wmf(1).NumPlots, StringTable.ReadString(1104949), 17, 18, 1, Fit2Mdls(NumOK).Wmf(1).WmfName, Fit2Mdls(NumOK).SectionCount, _cellTexts, Section2, Fit2Mdls(NumOK).SectionList, _hypothesisType)
 		End If
 		If Fit2Mdls(NumOK).Wmf(2).NumPlots > 0 Then
 			_hypothesisType.FirstSectionTitle = 1
-			AutoReportModule.SyncState(Fit2Mdls(NumOK).Wmf(2).NumPlots, StringTable.GetString(1105026), 17, 18, 1, Fit2Mdls(NumOK).Wmf(2).WmfName, Fit2Mdls(NumOK).SectionCount, _cellTexts, Section2, Fit2Mdls(NumOK).SectionList, _hypothesisType)
+			AutoReportModule.SyncState(Fit2Mdls(NumOK).Wmf(2).NumPlots, StringTable.ReadString(1105026), 17, 18, 1, Fit2Mdls(NumOK).Wmf(2).WmfName, Fit2Mdls(NumOK).SectionCount, _cellTexts, Section2, Fit2Mdls(NumOK).SectionList, _hypothesisType)
 		End If
 		If Fit2Mdls(NumOK).Wmf(3).NumPlots > 0 Then
 			_hypothesisType.FirstSectionTitle = 1
-			AutoReportModule.SyncState(Fit2Mdls(NumOK).Wmf(3).NumPlots, StringTable.GetString(1105081), 17, 18, 1, Fit2Mdls(NumOK).Wmf(3).WmfName, Fit2Mdls(NumOK).SectionCount, _cellTexts, Section2, Fit2Mdls(NumOK).SectionList, _hypothesisType)
+			AutoReportModule.SyncState(Fit2Mdls(NumOK).Wmf(3).NumPlots, StringTable.ReadString(1105081), 17, 18, 1, Fit2Mdls(NumOK).Wmf(3).WmfName, Fit2Mdls(NumOK).SectionCount, _cellTexts, Section2, Fit2Mdls(NumOK).SectionList, _hypothesisType)
 		End If
 		If Fit2Mdls(NumOK).Wmf(4).NumPlots > 0 Then
 			_hypothesisType.FirstSectionTitle = 1
-			AutoReportModule.SyncState(Fit2Mdls(NumOK).Wmf(4).NumPlots, StringTable.GetString(1105182), 17, 18, 1, Fit2Mdls(NumOK).Wmf(4).WmfName, Fit2Mdls(NumOK).SectionCount, _cellTexts, Section2, Fit2Mdls(NumOK).SectionList, _hypothesisType)
+			AutoReportModule.SyncState(Fit2Mdls(NumOK).Wmf(4).NumPlots, StringTable.ReadString(1105182), 17, 18, 1, Fit2Mdls(NumOK).Wmf(4).WmfName, Fit2Mdls(NumOK).SectionCount, _cellTexts, Section2, Fit2Mdls(NumOK).SectionList, _hypothesisType)
 		End If
 		If Fit2Mdls_HP(NumOK).Wmf(1).NumPlots > 0 Then
 			_hypothesisType.FirstSectionTitle = 1
-			AutoReportModule.SyncState(Fit2Mdls_HP(NumOK).Wmf(1).NumPlots, StringTable.GetString(1105261), 17, 18, 1, Fit2Mdls_HP(NumOK).Wmf(1).WmfName, Fit2Mdls(NumOK).SectionCount, _cellTexts, Section2, Fit2Mdls(NumOK).SectionList, _hypothesisType)
+			AutoReportModule.SyncState(Fit2Mdls_HP(NumOK).Wmf(1).NumPlots, StringTable.ReadString(1105261), 17, 18, 1, Fit2Mdls_HP(NumOK).Wmf(1).WmfName, Fit2Mdls(NumOK).SectionCount, _cellTexts, Section2, Fit2Mdls(NumOK).SectionList, _hypothesisType)
 		End If
 		If Fit2Mdls_HP(NumOK).Wmf(2).NumPlots > 0 Then
 			_hypothesisType.FirstSectionTitle = 1
-			AutoReportModule.SyncState(Fit2Mdls_HP(NumOK).Wmf(2).NumPlots, StringTable.GetString(1105338), 17, 18, 1, Fit2Mdls_HP(NumOK).Wmf(2).WmfName, Fit2Mdls(NumOK).SectionCount, _cellTexts, Section2, Fit2Mdls(NumOK).SectionList, _hypothesisType)
+			AutoReportModule.SyncState(Fit2Mdls_HP(NumOK).Wmf(2).NumPlots, StringTable.ReadString(1105338), 17, 18, 1, Fit2Mdls_HP(NumOK).Wmf(2).WmfName, Fit2Mdls(NumOK).SectionCount, _cellTexts, Section2, Fit2Mdls(NumOK).SectionList, _hypothesisType)
 		End If
 		If Fit2Mdls(NumOK).Wmf(5).NumPlots > 0 Then
 			_hypothesisType.FirstSectionTitle = 1
-			AutoReportModule.SyncState(Fit2Mdls(NumOK).Wmf(5).NumPlots, StringTable.GetString(1105441), 17, 18, 1, Fit2Mdls(NumOK).Wmf(5).WmfName, Fit2Mdls(NumOK).SectionCount, _cellTexts, Section2, Fit2Mdls(NumOK).SectionList, _hypothesisType)
+			AutoReportModule.SyncState(Fit2Mdls(NumOK).Wmf(5).NumPlots, StringTable.ReadString(1105441), 17, 18, 1, Fit2Mdls(NumOK).Wmf(5).WmfName, Fit2Mdls(NumOK).SectionCount, _cellTexts, Section2, Fit2Mdls(NumOK).SectionList, _hypothesisType)
 		End If
 		If Fit2Mdls(NumOK).Wmf(6).NumPlots > 0 Then
 			_hypothesisType.FirstSectionTitle = 1
-			AutoReportModule.SyncState(Fit2Mdls(NumOK).Wmf(6).NumPlots, StringTable.GetString(1105482), 17, 18, 1, Fit2Mdls(NumOK).Wmf(6).WmfName, Fit2Mdls(NumOK).SectionCount, _cellTexts, Section2, Fit2Mdls(NumOK).SectionList, _hypothesisType)
+			AutoReportModule.SyncState(Fit2Mdls(NumOK).Wmf(6).NumPlots, StringTable.ReadString(1105482), 17, 18, 1, Fit2Mdls(NumOK).Wmf(6).WmfName, Fit2Mdls(NumOK).SectionCount, _cellTexts, Section2, Fit2Mdls(NumOK).SectionList, _hypothesisType)
 		End If
 
 		ProcDataHelpers.WriteReportHeader(_panelForm, _hypothesisType, "")
@@ -402,7 +402,7 @@ ShowMsg:
 
 		' A blank spec is replaced by the default text and written back into the panel object, so
 		' ParseIntervals never receives an empty string.
-		If Len(Trim(CStr(_panelObjects(67).V(0)))) = 0 Then _panelObjects(67).V(0) = StringTable.GetString(639644)
+		If Len(Trim(CStr(_panelObjects(67).V(0)))) = 0 Then _panelObjects(67).V(0) = StringTable.ReadString(639644)
 
 		With _panelObjects(67)
 

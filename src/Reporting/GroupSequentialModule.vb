@@ -664,7 +664,7 @@ Module GroupSequentialModule
         Dim LCLMedian As Double   ' 100(1- Alpha)% Lower Conf Limit Median (Nonparametric)
         Dim Mean As Double   ' Mean
         Dim Median As Double   ' Median (Nonparametric)
-        Dim SampleSize As Double   ' Sample Size
+        Dim N As Double   ' Sample Size
         Dim EventCount As Double   ' Event Count
         Dim SE As Double   ' Standard Error Of The Mean
         Dim StdDev As Double   ' Standard Deviation
@@ -685,7 +685,7 @@ Module GroupSequentialModule
             x.LCLMedian = LCLMedian
             x.Mean = Mean
             x.Median = Median
-            x.SampleSize = SampleSize
+            x.N = N
             x.EventCount = EventCount
             x.SE = SE
             x.StdDev = StdDev

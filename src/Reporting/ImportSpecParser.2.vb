@@ -6,7 +6,7 @@ Partial Module ImportSpecParser
         Try
             ParseSpecification(d)
         Catch e As Exception
-            Dim r = MessageBox.Show(Err.Description & StringTable.GetString(519534), StringTable.GetString(519601), MessageBoxButtons.OK, MessageBoxIcon.Hand)
+            Dim r = MessageBox.Show(Err.Description & StringTable.ReadString(519534), StringTable.ReadString(519601), MessageBoxButtons.OK, MessageBoxIcon.Hand)
         End Try
 
     End Sub

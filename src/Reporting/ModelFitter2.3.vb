@@ -45,36 +45,36 @@ Partial Friend NotInheritable Class ModelFitter2
 		' ReDim clears entries left by an earlier build. Model1 then holds the term numbers of
 		' selected terms, in order.
 		ReDim Fit.FPT.Model1(11)
-		Labels(1) = StringTable.GetString(956260)
+		Labels(1) = StringTable.ReadString(956260)
 		ModelText = Labels(1)
-		YExpression = StringTable.GetString(28406)
+		YExpression = StringTable.ReadString(28406)
 		For TermIndex = 1 To 10
 			If Fit.FPT.Inn(TermIndex) > 0 Then
 				TermCountTotal += 1
 				Fit.FPT.Model1(TermCountTotal) = TermIndex  'parm #
-				TermBuffer = StringTable.GetString(306732)
+				TermBuffer = StringTable.ReadString(306732)
 				If Fit.FPT.Mult(TermIndex) <> 1 Then
-					TermBuffer = CStr(Fit.FPT.Mult(TermIndex)) & StringTable.GetString(566555)
+					TermBuffer = CStr(Fit.FPT.Mult(TermIndex)) & StringTable.ReadString(566555)
 				End If
 				If Fit.FPT.Add(TermIndex) <> 0 Then  'add
-					TermBuffer = TermBuffer & StringTable.GetString(393449) & CStr(Fit.FPT.Add(TermIndex))
+					TermBuffer = TermBuffer & StringTable.ReadString(393449) & CStr(Fit.FPT.Add(TermIndex))
 				End If
-				If TermBuffer <> StringTable.GetString(306732) Then
-					TermBuffer = StringTable.GetString(37525) & TermBuffer & StringTable.GetString(37224)
+				If TermBuffer <> StringTable.ReadString(306732) Then
+					TermBuffer = StringTable.ReadString(37525) & TermBuffer & StringTable.ReadString(37224)
 				End If
-				TermText = ListSamples.BuildTransformLabel(0, TermNames(Fit.FPT.Inn(TermIndex)), StringTable.GetString(4258), TermBuffer)
+				TermText = ListSamples.BuildTransformLabel(0, TermNames(Fit.FPT.Inn(TermIndex)), StringTable.ReadString(4258), TermBuffer)
 				' Labels(1) is the leading label, so terms start at slot 2. Terms 6–10 restart
 				' numbering, so term 7 gets number 2.
 				If TermIndex <= 5 Then
-					Labels(TermCountTotal + 1) = StringTable.GetString(2962) & CStr(TermIndex)
+					Labels(TermCountTotal + 1) = StringTable.ReadString(2962) & CStr(TermIndex)
 				Else
-					Labels(TermCountTotal + 1) = StringTable.GetString(2942) & CStr(TermIndex - 5)
+					Labels(TermCountTotal + 1) = StringTable.ReadString(2942) & CStr(TermIndex - 5)
 				End If
-				TermText = Labels(TermCountTotal + 1) & StringTable.GetString(559263) & TermText & StringTable.GetString(37224)
+				TermText = Labels(TermCountTotal + 1) & StringTable.ReadString(559263) & TermText & StringTable.ReadString(37224)
 				If TermIndex <= 5 Then
-					ModelText = ModelText & StringTable.GetString(393449) & TermText
+					ModelText = ModelText & StringTable.ReadString(393449) & TermText
 				Else
-					YExpression = YExpression & StringTable.GetString(393449) & TermText
+					YExpression = YExpression & StringTable.ReadString(393449) & TermText
 				End If
 			End If
 		Next
@@ -84,15 +84,15 @@ Partial Friend NotInheritable Class ModelFitter2
 
 		' No denominator term selected gives a numerator-only model. An empty numerator gives the
 		' second form.
-		If YExpression = StringTable.GetString(28406) Then
+		If YExpression = StringTable.ReadString(28406) Then
 			Fit.FPT.Mdl = ModelText
 			Fit.FPT.Model = ModelText
-		ElseIf ModelText = StringTable.GetString(28406) Then
-			Fit.FPT.Mdl = StringTable.GetString(964171) & YExpression & StringTable.GetString(37224)
-			Fit.FPT.Model = StringTable.GetString(964178) & YExpression & StringTable.GetString(37224)
+		ElseIf ModelText = StringTable.ReadString(28406) Then
+			Fit.FPT.Mdl = StringTable.ReadString(964171) & YExpression & StringTable.ReadString(37224)
+			Fit.FPT.Model = StringTable.ReadString(964178) & YExpression & StringTable.ReadString(37224)
 		Else
-			Fit.FPT.Mdl = StringTable.GetString(37525) & ModelText & StringTable.GetString(956280) & YExpression & StringTable.GetString(37224)
-			Fit.FPT.Model = StringTable.GetString(37525) & ModelText & StringTable.GetString(954597) & YExpression & StringTable.GetString(37224)
+			Fit.FPT.Mdl = StringTable.ReadString(37525) & ModelText & StringTable.ReadString(956280) & YExpression & StringTable.ReadString(37224)
+			Fit.FPT.Model = StringTable.ReadString(37525) & ModelText & StringTable.ReadString(954597) & YExpression & StringTable.ReadString(37224)
 		End If
 
 		YExpression = ""
@@ -100,7 +100,7 @@ Partial Friend NotInheritable Class ModelFitter2
 
 		' Mdl and Model are assigned even when no term is selected.
 		If TermCountTotal = 0 Then
-			ErrorMessage = StringTable.GetString(956287)
+			ErrorMessage = StringTable.ReadString(956287)
 			Exit Sub
 		End If
 

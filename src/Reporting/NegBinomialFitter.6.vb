@@ -22,9 +22,9 @@ Namespace Reporting
                 End If
                 If _rowCounter = 0 Then
                     ChartHelpers.PollForCancel()
-                    AutoReportModule.SetReportTitleOnly(StringTable.GetString(14010), 0, _reportDocument)
-                    AutoReportModule.Invoke("", 0, d.YName, 0, StringTable.GetString(567592), 0, StringTable.GetString(1113732), 0, "", 0, "", 0, d.TName, 0, _reportDocument)
-                    AutoReportModule.Invoke(StringTable.GetString(525881), 0, StringTable.GetString(1113481), 0, StringTable.GetString(294819), 0, StringTable.GetString(1113765), 0, StringTable.GetString(828940), 0, StringTable.GetString(1113772), 0, StringTable.GetString(1113488), 0, _reportDocument)
+                    AutoReportModule.SetReportTitleOnly(StringTable.ReadString(14010), 0, _reportDocument)
+                    AutoReportModule.Invoke("", 0, d.YName, 0, StringTable.ReadString(567592), 0, StringTable.ReadString(1113732), 0, "", 0, "", 0, d.TName, 0, _reportDocument)
+                    AutoReportModule.Invoke(StringTable.ReadString(525881), 0, StringTable.ReadString(1113481), 0, StringTable.ReadString(294819), 0, StringTable.ReadString(1113765), 0, StringTable.ReadString(828940), 0, StringTable.ReadString(1113772), 0, StringTable.ReadString(1113488), 0, _reportDocument)
                 End If
                 _rowCounter = _rowCounter + 1
                 ' ReDim clears the previous row's values. Slot 0 is unused and slots 1 to 7 match
@@ -54,39 +54,39 @@ Namespace Reporting
             Dim Row As Integer
             Dim FRow As Integer
 
-            Call AutoReportModule.SetReportTitleOnly(StringTable.GetString(635239), 0, _reportDocument)
-            AutoReportModule.Invoke(StringTable.GetString(449243), 0, StringTable.GetString(294819), 0, StringTable.GetString(145154), 0, StringTable.GetString(294819), 0, _reportDocument)
+            Call AutoReportModule.SetReportTitleOnly(StringTable.ReadString(635239), 0, _reportDocument)
+            AutoReportModule.Invoke(StringTable.ReadString(449243), 0, StringTable.ReadString(294819), 0, StringTable.ReadString(145154), 0, StringTable.ReadString(294819), 0, _reportDocument)
 
             Row = 0
             FRow = 0
             Row = Row + 1
-            Data(Row, 1) = StringTable.GetString(583102)
+            Data(Row, 1) = StringTable.ReadString(583102)
             Data(Row, 2) = d.YName
             If d.NumTVars > 0 Then
                 ' Only the first term factor is named. The frequency lookup below uses the same
                 ' _termFactorIndex.
                 tFmt = ProcDataHelpers.GetVarDisplayName(_termFactors(1), _termFactorIndex, 0)
             Else
-                tFmt = StringTable.GetString(167297)
+                tFmt = StringTable.ReadString(167297)
             End If
             Row = Row + 1
-            Data(Row, 1) = StringTable.GetString(618397)
+            Data(Row, 1) = StringTable.ReadString(618397)
             Data(Row, 2) = tFmt
             If d.NumFreqs > 0 Then
                 Freq = ProcDataHelpers.GetVarDisplayName(_frequencyFactors(1), _termFactorIndex, 0)
             Else
-                Freq = StringTable.GetString(167297)
+                Freq = StringTable.ReadString(167297)
             End If
             Row = Row + 1
-            Data(Row, 1) = StringTable.GetString(950651)
+            Data(Row, 1) = StringTable.ReadString(950651)
             Data(Row, 2) = Freq
             Row = Row + 1
-            Data(Row, 1) = StringTable.GetString(979025)
+            Data(Row, 1) = StringTable.ReadString(979025)
             ' With Option Strict Off, numeric values are converted implicitly into the string
             ' cells.
             Data(Row, 2) = d.NumCXVars + d.NumNXVars
             Row = Row + 1
-            Data(Row, 1) = StringTable.GetString(989622)
+            Data(Row, 1) = StringTable.ReadString(989622)
             ' The intercept flag is subtracted so that it is not counted as a predictor. For
             ' example, 5 active Xs with an intercept of 1 gives 4.
             Data(Row, 2) = e.NumActiveXs - d.Mdl.Intercept
@@ -94,46 +94,46 @@ Namespace Reporting
             ' always has the same number of rows.
             If d.Mdl.Intercept = 0 Then
                 Row = Row + 1
-                Data(Row, 1) = StringTable.GetString(1113789)
+                Data(Row, 1) = StringTable.ReadString(1113789)
                 Data(Row, 2) = ""
             Else
                 Row = Row + 1
-                Data(Row, 1) = StringTable.GetString(1113789)
+                Data(Row, 1) = StringTable.ReadString(1113789)
                 Data(Row, 2) = ListSamples.FormatNumberValue(e.LogLikeMax, _formatStrings(6))
             End If
             Row = Row + 1
-            Data(Row, 1) = StringTable.GetString(1113854)
+            Data(Row, 1) = StringTable.ReadString(1113854)
             Data(Row, 2) = ListSamples.FormatNumberValue(e.LogLike, _formatStrings(6))
             Row = Row + 1
-            Data(Row, 1) = StringTable.GetString(989716)
+            Data(Row, 1) = StringTable.ReadString(989716)
             ' The iteration count and the maximum are joined by a separator string, for example 7,
             ' separator, 25.
-            Data(Row, 2) = e.Iterations & StringTable.GetString(278327) & d.MaxIterations
+            Data(Row, 2) = e.Iterations & StringTable.ReadString(278327) & d.MaxIterations
             Row = Row + 1
-            Data(Row, 1) = StringTable.GetString(1113897)
+            Data(Row, 1) = StringTable.ReadString(1113897)
             Data(Row, 2) = d.MinBetaChange
             Row = Row + 1
-            Data(Row, 1) = StringTable.GetString(1113936)
-            Data(Row, 2) = ListSamples.FormatNumberValue(e.PctDiffLL, StringTable.GetString(181898))
+            Data(Row, 1) = StringTable.ReadString(1113936)
+            Data(Row, 2) = ListSamples.FormatNumberValue(e.PctDiffLL, StringTable.ReadString(181898))
             Row = Row + 1
-            Data(Row, 1) = StringTable.GetString(579400)
+            Data(Row, 1) = StringTable.ReadString(579400)
             Data(Row, 2) = ListSamples.FormatNumberValue(e.Beta(0), _formatStrings(1))
             Row = Row + 1
-            Data(Row, 1) = StringTable.GetString(989883)
-            Data(Row, 2) = StringTable.GetString(979436) & _ccString
+            Data(Row, 1) = StringTable.ReadString(989883)
+            Data(Row, 2) = StringTable.ReadString(979436) & _ccString
             ' FRow is 12 here. The right-hand rows (2 or 3) are only printed if they fit within
             ' these 12 rows.
             FRow = Row
             Row = 0
             Row = Row + 1
-            Data(Row, 3) = StringTable.GetString(923314)
+            Data(Row, 3) = StringTable.ReadString(923314)
             Data(Row, 4) = _rowLimit
             Row = Row + 1
-            Data(Row, 3) = StringTable.GetString(923510)
+            Data(Row, 3) = StringTable.ReadString(923510)
             Data(Row, 4) = d.N
             If d.NumFreqs > 0 Then
                 Row = Row + 1
-                Data(Row, 3) = StringTable.GetString(978941)
+                Data(Row, 3) = StringTable.ReadString(978941)
                 Data(Row, 4) = d.SumWeights
             End If
             ' Right-hand cells past the last filled right row are Nothing and print empty.
@@ -148,8 +148,8 @@ Namespace Reporting
             Dim I As Integer
             Dim J As Integer
 
-            AutoReportModule.SetReportTitleOnly(StringTable.GetString(108516), 0, _reportDocument)
-            AutoReportModule.Invoke(StringTable.GetString(294197), 0, StringTable.GetString(207229), 0, StringTable.GetString(83264), 0, StringTable.GetString(83279), 0, _reportDocument)
+            AutoReportModule.SetReportTitleOnly(StringTable.ReadString(108516), 0, _reportDocument)
+            AutoReportModule.Invoke(StringTable.ReadString(294197), 0, StringTable.ReadString(207229), 0, StringTable.ReadString(83264), 0, StringTable.ReadString(83279), 0, _reportDocument)
             ' The title and header are already written at this point. With zero total weight the
             ' table keeps its header but gets no rows or layout, and the divisions below are
             ' skipped.

@@ -3,7 +3,7 @@ Partial Friend NotInheritable Class NonlinearFitter2
 
     Private Sub BuildEquationText()
         BetaText = Fit.FPT.Beta(1).ToString()
-        OutputHeader = StringTable.GetString(28406)
+        OutputHeader = StringTable.ReadString(28406)
         ' Beta(1) is the constant term. OuterIndex advances only for parameters with Inn > 0, so
         ' the third such term uses Beta(4).
         OuterIndex = 1
@@ -12,33 +12,33 @@ Partial Friend NotInheritable Class NonlinearFitter2
                 OuterIndex += 1
                 CurrentTerm = Fit.FPT.LabTranX
                 If Fit.FPT.Mult(ParamIndex) <> 1 Then
-                    CurrentTerm = CStr(Fit.FPT.Mult(ParamIndex)) & StringTable.GetString(195739) & Fit.FPT.LabTranX
+                    CurrentTerm = CStr(Fit.FPT.Mult(ParamIndex)) & StringTable.ReadString(195739) & Fit.FPT.LabTranX
                 End If
                 If Fit.FPT.Add(ParamIndex) <> 0 Then
-                    CurrentTerm = CurrentTerm & StringTable.GetString(393449) & CStr(Fit.FPT.Add(ParamIndex))
+                    CurrentTerm = CurrentTerm & StringTable.ReadString(393449) & CStr(Fit.FPT.Add(ParamIndex))
                 End If
                 ' Wrap the term only when a multiplier or offset changed it.
                 If CurrentTerm <> Fit.FPT.LabTranX Then
-                    CurrentTerm = StringTable.GetString(37525) & CurrentTerm & StringTable.GetString(37224)
+                    CurrentTerm = StringTable.ReadString(37525) & CurrentTerm & StringTable.ReadString(37224)
                 End If
-                TermSuffix = ListSamples.BuildTransformLabel(0, TermNames(Fit.FPT.Inn(ParamIndex)), StringTable.GetString(4258), CurrentTerm)
+                TermSuffix = ListSamples.BuildTransformLabel(0, TermNames(Fit.FPT.Inn(ParamIndex)), StringTable.ReadString(4258), CurrentTerm)
                 ' The sign is carried by the joining text, so the coefficient is written as its
                 ' absolute value.
                 If Fit.FPT.Beta(OuterIndex) < 0 Then
                     If OutputMode = 2 Then
-                        BetaText = BetaText & StringTable.GetString(954615) & Trim(CStr(Math.Abs(Fit.FPT.Beta(OuterIndex)))) & StringTable.GetString(954578) & TermSuffix
+                        BetaText = BetaText & StringTable.ReadString(954615) & Trim(CStr(Math.Abs(Fit.FPT.Beta(OuterIndex)))) & StringTable.ReadString(954578) & TermSuffix
                     Else
-                        BetaText = BetaText & StringTable.GetString(954615) & Trim(CStr(Math.Abs(Fit.FPT.Beta(OuterIndex)))) & StringTable.GetString(954578) & TermSuffix
+                        BetaText = BetaText & StringTable.ReadString(954615) & Trim(CStr(Math.Abs(Fit.FPT.Beta(OuterIndex)))) & StringTable.ReadString(954578) & TermSuffix
                     End If
                 ElseIf OutputMode = 2 Then
-                    BetaText = BetaText & StringTable.GetString(954573) & Trim(CStr(Math.Abs(Fit.FPT.Beta(OuterIndex)))) & StringTable.GetString(954578) & TermSuffix
+                    BetaText = BetaText & StringTable.ReadString(954573) & Trim(CStr(Math.Abs(Fit.FPT.Beta(OuterIndex)))) & StringTable.ReadString(954578) & TermSuffix
                 Else
-                    BetaText = BetaText & StringTable.GetString(954573) & Trim(CStr(Math.Abs(Fit.FPT.Beta(OuterIndex)))) & StringTable.GetString(954578) & TermSuffix
+                    BetaText = BetaText & StringTable.ReadString(954573) & Trim(CStr(Math.Abs(Fit.FPT.Beta(OuterIndex)))) & StringTable.ReadString(954578) & TermSuffix
                 End If
             End If
         Next
-        ResultText = StringTable.GetString(37525) & BetaText & StringTable.GetString(37224)
-        ListSamples.TrimSpaces(ResultText, StringTable.GetString(50523))
+        ResultText = StringTable.ReadString(37525) & BetaText & StringTable.ReadString(37224)
+        ListSamples.TrimSpaces(ResultText, StringTable.ReadString(50523))
         BetaText = ""
     End Sub
 

@@ -38,7 +38,7 @@ Module PlotPresets
         plotInput.SpInParms.GroupName = New String(limits.NumGroups) {}
         Row = 0
         For i = 1 To limits.NumGroups
-            plotInput.SpInParms.GroupName(i) = StringTable.GetString(62041) & i.ToString
+            plotInput.SpInParms.GroupName(i) = StringTable.ReadString(62041) & i.ToString
             For j = 1 To limits.NumPointsPerGroup
                 ' Row keeps counting across groups. With 5 points per group, group 2 starts at row
                 ' 6 and group 6 ends at row 30.
@@ -950,10 +950,10 @@ Module PlotPresets
             DataLabelOverrideColor = 0
             DataLabelOverrideSize = 0
             Labs.Title1(2).InitNormalText11(1,
-                                            StringTable.GetString(564964))
+                                            StringTable.ReadString(564964))
             Labs.Title1(2).ApplyLayoutPreset(2)
             Labs.Title2(2).InitNormalText11(1,
-                                            StringTable.GetString(230843))
+                                            StringTable.ReadString(230843))
             Labs.Title2(2).ApplyLayoutPreset(2)
             Labs.Title2(2).Font.Size = 9
 
@@ -981,17 +981,17 @@ Module PlotPresets
                 Select Case subTypeId
                     Case 0, 36
                         .Label.InitNormalText10(1,
-                                                StringTable.GetString(564978))
+                                                StringTable.ReadString(564978))
                     Case 24
                         .Label.InitNormalText10(1,
-                                                StringTable.GetString(564978))
+                                                StringTable.ReadString(564978))
                     Case Else
                         .Label.InitNormalText10(1,
                                                 "")
                 End Select
                 .Label.ApplyLayoutPreset(5)
                 .Label2.InitNormalText10(0,
-                                         StringTable.GetString(25166))
+                                         StringTable.ReadString(25166))
                 .Label2.ApplyLayoutPreset(5)
                 .ShiftH = 0
                 .ShiftV = 0
@@ -1089,29 +1089,29 @@ Module PlotPresets
                                                        i,
                                                        .SymbolLabels(i))
                 Next
-                .TextLabels(1).TxT.Text = StringTable.GetString(567474)
-                .TextLabels(2).TxT.Text = StringTable.GetString(14010)
-                .TextLabels(3).TxT.Text = StringTable.GetString(567495)
-                .TextLabels(4).TxT.Text = StringTable.GetString(567514)
-                .TextLabels(5).TxT.Text = StringTable.GetString(12794)
-                .TextLabels(6).TxT.Text = StringTable.GetString(11812)
-                .TextLabels(7).TxT.Text = StringTable.GetString(159965)
-                .TextLabels(8).TxT.Text = StringTable.GetString(10785)
-                .TextLabels(9).TxT.Text = StringTable.GetString(108328)
-                .TextLabels(10).TxT.Text = StringTable.GetString(159986)
-                .TextLabels(11).TxT.Text = StringTable.GetString(160005)
-                .TextLabels(12).TxT.Text = StringTable.GetString(159919)
-                .TextLabels(13).TxT.Text = StringTable.GetString(567533)
-                .TextLabels(14).TxT.Text = StringTable.GetString(58550)
-                .TextLabels(15).TxT.Text = StringTable.GetString(58569)
-                .TextLabels(16).TxT.Text = StringTable.GetString(58594)
-                .TextLabels(17).TxT.Text = StringTable.GetString(58613)
-                .TextLabels(18).TxT.Text = StringTable.GetString(63401)
-                .TextLabels(19).TxT.Text = StringTable.GetString(567735)
-                .TextLabels(20).TxT.Text = StringTable.GetString(567772)
-                .TextLabels(21).TxT.Text = StringTable.GetString(567809)
-                .TextLabels(22).TxT.Text = StringTable.GetString(567834)
-                .TextLabels(23).TxT.Text = StringTable.GetString(567863)
+                .TextLabels(1).TxT.Text = StringTable.ReadString(567474)
+                .TextLabels(2).TxT.Text = StringTable.ReadString(14010)
+                .TextLabels(3).TxT.Text = StringTable.ReadString(567495)
+                .TextLabels(4).TxT.Text = StringTable.ReadString(567514)
+                .TextLabels(5).TxT.Text = StringTable.ReadString(12794)
+                .TextLabels(6).TxT.Text = StringTable.ReadString(11812)
+                .TextLabels(7).TxT.Text = StringTable.ReadString(159965)
+                .TextLabels(8).TxT.Text = StringTable.ReadString(10785)
+                .TextLabels(9).TxT.Text = StringTable.ReadString(108328)
+                .TextLabels(10).TxT.Text = StringTable.ReadString(159986)
+                .TextLabels(11).TxT.Text = StringTable.ReadString(160005)
+                .TextLabels(12).TxT.Text = StringTable.ReadString(159919)
+                .TextLabels(13).TxT.Text = StringTable.ReadString(567533)
+                .TextLabels(14).TxT.Text = StringTable.ReadString(58550)
+                .TextLabels(15).TxT.Text = StringTable.ReadString(58569)
+                .TextLabels(16).TxT.Text = StringTable.ReadString(58594)
+                .TextLabels(17).TxT.Text = StringTable.ReadString(58613)
+                .TextLabels(18).TxT.Text = StringTable.ReadString(63401)
+                .TextLabels(19).TxT.Text = StringTable.ReadString(567735)
+                .TextLabels(20).TxT.Text = StringTable.ReadString(567772)
+                .TextLabels(21).TxT.Text = StringTable.ReadString(567809)
+                .TextLabels(22).TxT.Text = StringTable.ReadString(567834)
+                .TextLabels(23).TxT.Text = StringTable.ReadString(567863)
             End With
 
             'DATA LINES
@@ -1243,7 +1243,7 @@ Module PlotPresets
                 ' GridLine1(1) is the only grid line active by default, and the only one given a
                 ' caption.
                 .Active = 1
-                .Txt = StringTable.GetString(5922)
+                .Txt = StringTable.ReadString(5922)
                 .Line.Configure(_ObjectNumType.One,
                                 _ObjectFormatSource.SingleBase,
                                 0,
@@ -1799,16 +1799,16 @@ Module PlotPresets
             End With
 
             Axis(0).Label.InitNormalText11(1,
-                                           StringTable.GetString(207165))
+                                           StringTable.ReadString(207165))
             Axis(0).Label.ApplyLayoutPreset(6)
             Axis(1).Label.InitNormalText11(0,
-                                           StringTable.GetString(207165))
+                                           StringTable.ReadString(207165))
             Axis(1).Label.ApplyLayoutPreset(7)
             Axis(2).Label.InitNormalText11(0,
-                                           StringTable.GetString(564971))
+                                           StringTable.ReadString(564971))
             Axis(2).Label.ApplyLayoutPreset(9)
             Axis(3).Label.InitNormalText11(1,
-                                           StringTable.GetString(564971))
+                                           StringTable.ReadString(564971))
             Axis(3).Label.ApplyLayoutPreset(9)
             With Axis(0).Ref
                 .Active = 1
@@ -1952,7 +1952,7 @@ Module PlotPresets
             Dim StringLen As Integer
 
             ReDim Parse(0)
-            Parse(0) = StringTable.GetString(2962)
+            Parse(0) = StringTable.ReadString(2962)
 
             Num = SeriesModule.SplitByString(source,
                                              GlobalSettings.LocalizedTextFortySix,

@@ -4,7 +4,7 @@ Partial Friend NotInheritable Class ProfileCalculator
    Private Sub WriteSummaryTable()
       ' The confidence level is shown as a percentage, so a _rawRatio of 0.05 gives 95 in the
       ' heading.
-      _headerTitle = StringTable.GetString(50523) & Format(100.0 * (1.0 - _rawRatio), StringTable.GetString(921568)) & StringTable.GetString(935383)
+      _headerTitle = StringTable.ReadString(50523) & Format(100.0 * (1.0 - _rawRatio), StringTable.ReadString(921568)) & StringTable.ReadString(935383)
       'Find the starting position of the rows
       If _outputMode = 1 Then
          _loopStartIndex = 1
@@ -42,7 +42,7 @@ Partial Friend NotInheritable Class ProfileCalculator
          If _printedFlag = 0 Then
             'Heading
             _printedFlag = 1
-            AutoReportModule.SetReportTitleOnly(_labelTable(16) & StringTable.GetString(278327) & _suffixText, 0, _heSection)
+            AutoReportModule.SetReportTitleOnly(_labelTable(16) & StringTable.ReadString(278327) & _suffixText, 0, _heSection)
             ' The buffer is cleared and columns start at 1; there are 5 columns, or 7 when
             ' observed and difference columns are shown.
             ReDim _outputRow(8)
@@ -84,7 +84,7 @@ Partial Friend NotInheritable Class ProfileCalculator
                _gridStepCounter += 1
             End If
             _runningIndex += 1
-            _outputRow(_runningIndex) = _gridStepCounter & StringTable.GetString(50523) & _columnStepCounter
+            _outputRow(_runningIndex) = _gridStepCounter & StringTable.ReadString(50523) & _columnStepCounter
          Else
             _gridStepCounter += 1
             _runningIndex += 1
@@ -174,10 +174,10 @@ Partial Friend NotInheritable Class ProfileCalculator
       ' Slots 0 and 1 stay empty, and only slot 2 of the sub-headers is filled.
       Dim headerLines(4) As String
       Dim subHeaderLines(4) As String
-      headerLines(2) = StringTable.GetString(935388) & ProcDataHelpers.FormatValueLabel(0, 0, 0, _tableIndex)
-      subHeaderLines(2) = StringTable.GetString(935407) & ProcDataHelpers.FormatValueLabel(0, 0, 0, _tableIndex)
-      headerLines(3) = StringTable.GetString(935436)
-      headerLines(4) = StringTable.GetString(935471)
+      headerLines(2) = StringTable.ReadString(935388) & ProcDataHelpers.FormatValueLabel(0, 0, 0, _tableIndex)
+      subHeaderLines(2) = StringTable.ReadString(935407) & ProcDataHelpers.FormatValueLabel(0, 0, 0, _tableIndex)
+      headerLines(3) = StringTable.ReadString(935436)
+      headerLines(4) = StringTable.ReadString(935471)
       With GlobalSettings.CurrentProcDataStorage
          .InitializeStorage(New Integer() {104, 105, 106, 107}, Nothing, 1, "", "", 108, 109, 110, 111, 112, 113, 114, 115, headerLines, subHeaderLines, Nothing, _panelObjects, "")
       End With

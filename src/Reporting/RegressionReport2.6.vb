@@ -8,25 +8,25 @@ Partial Friend NotInheritable Class RegressionReport2
     Private Sub WriteResults()
 
         'Add the heading
-        Call AutoReportModule.SetReportTitleOnly(StringTable.GetString(653798), 0, _output)
+        Call AutoReportModule.SetReportTitleOnly(StringTable.ReadString(653798), 0, _output)
 
 
         'Add the column titles
-        Call AutoReportModule.Invoke("", 0, StringTable.GetString(1159675), 0, StringTable.GetString(1159675), 0, _output)
+        Call AutoReportModule.Invoke("", 0, StringTable.ReadString(1159675), 0, StringTable.ReadString(1159675), 0, _output)
         ' Each value row below puts the PRESS figure in the first column and its ordinary
         ' counterpart in the second, matching these titles.
-        Call AutoReportModule.Invoke("", 0, StringTable.GetString(649375), 0, StringTable.GetString(848852), 0, _output)
-        Call AutoReportModule.Invoke(StringTable.GetString(822346), 0, StringTable.GetString(14010), 0, StringTable.GetString(14010), 0, _output)
+        Call AutoReportModule.Invoke("", 0, StringTable.ReadString(649375), 0, StringTable.ReadString(848852), 0, _output)
+        Call AutoReportModule.Invoke(StringTable.ReadString(822346), 0, StringTable.ReadString(14010), 0, StringTable.ReadString(14010), 0, _output)
 
 
         'Press
-        Call AutoReportModule.AppendValues(StringTable.GetString(1159684), 0, ListSamples.FormatNumberValue(_regression.Press, _regression.FormatSumOfSquares), _regression.DoubleFlag, ListSamples.FormatNumberValue(_regression.ErrorSumOfSquares, _regression.FormatSumOfSquares), _regression.DoubleFlag, _output, "", 0)
+        Call AutoReportModule.AppendValues(StringTable.ReadString(1159684), 0, ListSamples.FormatNumberValue(_regression.Press, _regression.FormatSumOfSquares), _regression.DoubleFlag, ListSamples.FormatNumberValue(_regression.ErrorSumOfSquares, _regression.FormatSumOfSquares), _regression.DoubleFlag, _output, "", 0)
 
         'Absolute Press
-        Call AutoReportModule.AppendValues(StringTable.GetString(1159733), 0, ListSamples.FormatNumberValue(_regression.PressAbs, _regression.FormatSumOfSquares), _regression.DoubleFlag, ListSamples.FormatNumberValue(_regression.ResidAbs, _regression.FormatSumOfSquares), _regression.DoubleFlag, _output, "", 0)
+        Call AutoReportModule.AppendValues(StringTable.ReadString(1159733), 0, ListSamples.FormatNumberValue(_regression.PressAbs, _regression.FormatSumOfSquares), _regression.DoubleFlag, ListSamples.FormatNumberValue(_regression.ResidAbs, _regression.FormatSumOfSquares), _regression.DoubleFlag, _output, "", 0)
 
         'Press R-Squared
-        Call AutoReportModule.AppendValues(StringTable.GetString(656345), 0, ListSamples.FormatNumberValue(_regression.PressR2, _regression.FormatRSquared), _regression.DoubleFlag, ListSamples.FormatNumberValue(_regression.RSquared, _regression.FormatRSquared), _regression.DoubleFlag, _output, "", 0)
+        Call AutoReportModule.AppendValues(StringTable.ReadString(656345), 0, ListSamples.FormatNumberValue(_regression.PressR2, _regression.FormatRSquared), _regression.DoubleFlag, ListSamples.FormatNumberValue(_regression.RSquared, _regression.FormatRSquared), _regression.DoubleFlag, _output, "", 0)
 
         'Notes
         If _regression.Notes = 1 Then

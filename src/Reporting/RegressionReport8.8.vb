@@ -17,7 +17,7 @@ Namespace Reporting
 
 			Dim rowCount As Integer
 			Dim note As String
-			Dim title As String = StringTable.GetString(1213190)
+			Dim title As String = StringTable.ReadString(1213190)
 			Dim currentRowKind As Integer
 			Dim rowKind As Integer
 			Dim cells() As Object
@@ -62,13 +62,13 @@ Namespace Reporting
 
 					WriteModelDescription(fullModel, 1, 1, rulers(4), report)
 
-					titles1 = New String(3) {StringTable.GetString(825506), StringTable.GetString(868279), "", ""}
-					titles2 = New String(3) {StringTable.GetString(924458), StringTable.GetString(847827), StringTable.GetString(204492), ""}
-					titles3 = New String(3) {StringTable.GetString(924467), StringTable.GetString(294830), StringTable.GetString(130270), ""}
-					titles4 = New String(3) {StringTable.GetString(924478), StringTable.GetString(924443), StringTable.GetString(294134), ""}
-					titles5 = New String(3) {StringTable.GetString(825938), StringTable.GetString(825929), "", ""}
-					titles6 = New String(3) {StringTable.GetString(924667), fullModel.ConfLevelStr + StringTable.GetString(938636), StringTable.GetString(85551), ""}
-					titles7 = New String(3) {StringTable.GetString(924667), fullModel.ConfLevelStr + StringTable.GetString(938636), StringTable.GetString(85614), ""}
+					titles1 = New String(3) {StringTable.ReadString(825506), StringTable.ReadString(868279), "", ""}
+					titles2 = New String(3) {StringTable.ReadString(924458), StringTable.ReadString(847827), StringTable.ReadString(204492), ""}
+					titles3 = New String(3) {StringTable.ReadString(924467), StringTable.ReadString(294830), StringTable.ReadString(130270), ""}
+					titles4 = New String(3) {StringTable.ReadString(924478), StringTable.ReadString(924443), StringTable.ReadString(294134), ""}
+					titles5 = New String(3) {StringTable.ReadString(825938), StringTable.ReadString(825929), "", ""}
+					titles6 = New String(3) {StringTable.ReadString(924667), fullModel.ConfLevelStr + StringTable.ReadString(938636), StringTable.ReadString(85551), ""}
+					titles7 = New String(3) {StringTable.ReadString(924667), fullModel.ConfLevelStr + StringTable.ReadString(938636), StringTable.ReadString(85614), ""}
 
 					' Header lines are written from index 2 down to 0, so index 0 ends up next to
 					' the data. Index 3 of each title array is never used.
@@ -89,7 +89,7 @@ Namespace Reporting
 				Select Case rowKind
 					Case 1
 
-						cells(1) = StringTable.GetString(525888)
+						cells(1) = StringTable.ReadString(525888)
 						cells(2) = ListSamples.FormatNumberValue(totalModel.Mat.Beta(1), totalModel.Fmt(1))
 						cells(3) = ListSamples.FormatNumberValue(totalModel.Mat.SeBeta(1), totalModel.Fmt(10))
 						cells(4) = ListSamples.FormatNumberValue(totalModel.Mat.TvBeta(1), totalModel.Fmt(12))
@@ -105,7 +105,7 @@ Namespace Reporting
 						AutoReportModule.AppendValues(cells(1), fullModel.Dbl, cells(2), fullModel.Dbl, cells(3), fullModel.Dbl, cells(4), fullModel.Dbl, cells(5), fullModel.Dbl, cells(6), fullModel.Dbl, cells(7), fullModel.Dbl, report, "", 0)
 
 					Case 2
-						cells(1) = StringTable.GetString(1213261)
+						cells(1) = StringTable.ReadString(1213261)
 						cells(2) = ListSamples.FormatNumberValue(fullModel.Mat.Beta(1), fullModel.Fmt(1))
 						cells(3) = ListSamples.FormatNumberValue(fullModel.Mat.SeBeta(1), fullModel.Fmt(10))
 						cells(4) = ListSamples.FormatNumberValue(fullModel.Mat.TvBeta(1), fullModel.Fmt(12))
@@ -118,9 +118,9 @@ Namespace Reporting
 
 					Case 3
 
-						AutoReportModule.WriteRow3(StringTable.GetString(1213290), 0, report, False, False, "", StringTable.GetString(50523), 0)
+						AutoReportModule.WriteRow3(StringTable.ReadString(1213290), 0, report, False, False, "", StringTable.ReadString(50523), 0)
 
-						cells(1) = StringTable.GetString(1213331)
+						cells(1) = StringTable.ReadString(1213331)
 						' Path a is coefficient 1 of the mediator model. Path b is coefficient 2
 						' of the full model. The total and direct rows both use coefficient 1.
 						pathA = mediatorModel.Mat.Beta(1)
@@ -178,7 +178,7 @@ Namespace Reporting
 						If (fullModel.BT.Active <> 0) Then
 
 							ReDim bootCells(10)
-							bootCells(1) = StringTable.GetString(1213364)
+							bootCells(1) = StringTable.ReadString(1213364)
 
 							If (pathASe >= 0) And (pathBSe >= 0) Then
 								indirect = fullModel.BT.MRB.R2.Value
@@ -223,51 +223,51 @@ Namespace Reporting
 			Select Case model.Rob.bx
 
 				Case 3
-					AutoReportModule.AppendFormattedNumber(StringTable.GetString(371709), 0, StringTable.GetString(1213389), 0, report, 3)
+					AutoReportModule.AppendFormattedNumber(StringTable.ReadString(371709), 0, StringTable.ReadString(1213389), 0, report, 3)
 
 				Case 2
-					AutoReportModule.AppendFormattedNumber(StringTable.GetString(371709), 0, StringTable.GetString(1213434), 0, report, 3)
+					AutoReportModule.AppendFormattedNumber(StringTable.ReadString(371709), 0, StringTable.ReadString(1213434), 0, report, 3)
 					' WeightType 0 selects a case-specific text; any nonzero value shares string
 					' 1213571 in both the bx = 2 and bx = 1 cases.
 					If (model.WeightType = 0) Then
-						AutoReportModule.AppendFormattedNumber(StringTable.GetString(1213481), 0, StringTable.GetString(1213494), 0, report, 3)
+						AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1213481), 0, StringTable.ReadString(1213494), 0, report, 3)
 					Else
-						AutoReportModule.AppendFormattedNumber(StringTable.GetString(1213481), 0, StringTable.GetString(1213571), 0, report, 3)
+						AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1213481), 0, StringTable.ReadString(1213571), 0, report, 3)
 					End If
 
 				Case 1
-					AutoReportModule.AppendFormattedNumber(StringTable.GetString(371709), 0, StringTable.GetString(1213636), 0, report, 3)
+					AutoReportModule.AppendFormattedNumber(StringTable.ReadString(371709), 0, StringTable.ReadString(1213636), 0, report, 3)
 					If (model.WeightType = 0) Then
-						AutoReportModule.AppendFormattedNumber(StringTable.GetString(1213481), 0, StringTable.GetString(1213683), 0, report, 3)
+						AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1213481), 0, StringTable.ReadString(1213683), 0, report, 3)
 					Else
-						AutoReportModule.AppendFormattedNumber(StringTable.GetString(1213481), 0, StringTable.GetString(1213571), 0, report, 3)
+						AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1213481), 0, StringTable.ReadString(1213571), 0, report, 3)
 					End If
 			End Select
 
 			If (showTestType <> 0) Then
 				If (model.Sind = 0) Then
-					AutoReportModule.AppendFormattedNumber(StringTable.GetString(1213748), 0, StringTable.GetString(1213775), 0, report, 3)
+					AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1213748), 0, StringTable.ReadString(1213775), 0, report, 3)
 				Else
-					AutoReportModule.AppendFormattedNumber(StringTable.GetString(1213748), 0, StringTable.GetString(1213798), 0, report, 3)
+					AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1213748), 0, StringTable.ReadString(1213798), 0, report, 3)
 				End If
 			End If
 
 			If (model.BT.Active <> 0) And (showBootstrap <> 0) Then
 				Dim intervalType As String
 				If (model.BT.CL_Type = 0) Then
-					intervalType = StringTable.GetString(148695)
+					intervalType = StringTable.ReadString(148695)
 				Else
-					intervalType = StringTable.GetString(954008)
+					intervalType = StringTable.ReadString(954008)
 				End If
-				AutoReportModule.AppendFormattedNumber(StringTable.GetString(1213823), 0, StringTable.GetString(1213844) & model.BT.Nb & StringTable.GetString(1213885) & model.BT.RandomSeed & StringTable.GetString(1213918) & intervalType, 0, report, 3)
+				AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1213823), 0, StringTable.ReadString(1213844) & model.BT.Nb & StringTable.ReadString(1213885) & model.BT.RandomSeed & StringTable.ReadString(1213918) & intervalType, 0, report, 3)
 			End If
 
 			' YPos indexes the response label. Labels 1 and 2 are always written, so VLab must
 			' hold at least two entries.
-			AutoReportModule.AppendFormattedNumber(StringTable.GetString(37311), 0, model.Mdl.VLab(model.YPos), 0, report, 3)
-			AutoReportModule.AppendFormattedNumber(StringTable.GetString(37316), 0, model.Mdl.VLab(1), 0, report, 3)
-			AutoReportModule.AppendFormattedNumber(StringTable.GetString(1213971), 0, model.Mdl.VLab(2), 0, report, 3)
-			AutoReportModule.AppendFormattedNumber(StringTable.GetString(696472), 0, model.NumCovars, 0, report, 3)
+			AutoReportModule.AppendFormattedNumber(StringTable.ReadString(37311), 0, model.Mdl.VLab(model.YPos), 0, report, 3)
+			AutoReportModule.AppendFormattedNumber(StringTable.ReadString(37316), 0, model.Mdl.VLab(1), 0, report, 3)
+			AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1213971), 0, model.Mdl.VLab(2), 0, report, 3)
+			AutoReportModule.AppendFormattedNumber(StringTable.ReadString(696472), 0, model.NumCovars, 0, report, 3)
 
 		End Sub
 

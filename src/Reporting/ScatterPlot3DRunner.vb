@@ -156,7 +156,7 @@ Friend NotInheritable Class ScatterPlot3DRunner
             ' ReDim takes an upper bound, so the list grows to CurrNum + 1 slots. Starting from
             ' CurrNum = 0, the first plot lands at index 1 and index 0 is left as it was.
             ReDim Preserve ScatterPlotList(CurrNum)
-            ScatterPlotList(CurrNum) = PathHelper.CombinePath(StringTable.GetString(1389970), StringTable.GetString(564789))
+            ScatterPlotList(CurrNum) = PathHelper.CombinePath(StringTable.ReadString(1389970), StringTable.ReadString(564789))
 
             ' SPL.MetaFileName now holds the same path as the new list entry.
             SPL.MetaFileName = ScatterPlotList(CurrNum)

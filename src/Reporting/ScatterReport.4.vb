@@ -249,8 +249,8 @@ Partial Friend NotInheritable Class ScatterReport
         ' MaxIterations -1 marks a failed check and 0 a pass. It is reset first so an earlier
         ' failure does not carry over.
         MaxIterations = 0
-        YAxisTitle = StringTable.GetString(193410)
-        XAxisTitle = StringTable.GetString(193410)
+        YAxisTitle = StringTable.ReadString(193410)
+        XAxisTitle = StringTable.ReadString(193410)
 
         'Find the variable numbers associated with the names from the names file.
         GroupIndices = New Integer(VariableCount) {}
@@ -284,9 +284,9 @@ Partial Friend NotInheritable Class ScatterReport
                 ' strings, and the reason text.
                 Dim ar(4) As String
                 ar(0) = Messages(5)
-                ar(1) = StringTable.GetString(50523)
+                ar(1) = StringTable.ReadString(50523)
                 ar(2) = CStr(ExtraIndex)
-                ar(3) = StringTable.GetString(50523)
+                ar(3) = StringTable.ReadString(50523)
                 ar(4) = Messages(14)
                 MsgBox(String.Concat(ar))
                 MaxIterations = -1
@@ -305,9 +305,9 @@ Partial Friend NotInheritable Class ScatterReport
             If SelectedIndices(LoopIndex) = 0 Then
                 Dim ar(4) As String
                 ar(0) = Messages(5)
-                ar(1) = StringTable.GetString(50523)
+                ar(1) = StringTable.ReadString(50523)
                 ar(2) = CStr(ExtraIndex)
-                ar(3) = StringTable.GetString(50523)
+                ar(3) = StringTable.ReadString(50523)
                 ar(4) = Messages(14)
                 MsgBox(String.Concat(ar))
                 MaxIterations = -1
@@ -326,9 +326,9 @@ Partial Friend NotInheritable Class ScatterReport
             If ResultMatrix(HeaderRows, ColumnTotal) < GlobalSettings.ChartScale Then
                 Dim ar(4) As String
                 ar(0) = Messages(5)
-                ar(1) = StringTable.GetString(50523)
+                ar(1) = StringTable.ReadString(50523)
                 ar(2) = CStr(FactorsB(LoopIndex).Var.VarNo)
-                ar(3) = StringTable.GetString(50523)
+                ar(3) = StringTable.ReadString(50523)
                 ar(4) = Messages(8)
                 MsgBox(String.Concat(ar))
                 MaxIterations = -1

@@ -182,9 +182,9 @@ FatalHandler:
             ReDim SummaryStatistic(NoCases)
             For Index = 1 To NoCases
                If IncludeLabelsFlag = 2 Then
-                  SummaryStatistic(Index) = StringTable.GetString(181898)
+                  SummaryStatistic(Index) = StringTable.ReadString(181898)
                Else
-                  SummaryStatistic(Index) = StringTable.GetString(2885)
+                  SummaryStatistic(Index) = StringTable.ReadString(2885)
                End If
             Next
          End If
@@ -192,9 +192,9 @@ FatalHandler:
          For Index = 1 To NoCases
             Select Case SummaryStatistic(Index)
                ' Entries that are already one of the two defaults are kept unchanged.
-               Case StringTable.GetString(181898), StringTable.GetString(2885)
+               Case StringTable.ReadString(181898), StringTable.ReadString(2885)
 
-               Case StringTable.GetString(306711)
+               Case StringTable.ReadString(306711)
                   ' The type is switched to Text only for this read and then restored, so the
                   ' entry keeps TextOrNumeric afterwards.
                   SavedType = VariableInfo(Index).InternalType
@@ -207,9 +207,9 @@ FatalHandler:
                   If Len(VarInfo.Format) > 0 Then
                      SummaryStatistic(Index) = VarInfo.Format
                   ElseIf IncludeLabelsFlag = 2 Then
-                     SummaryStatistic(Index) = StringTable.GetString(181898)
+                     SummaryStatistic(Index) = StringTable.ReadString(181898)
                   Else
-                     SummaryStatistic(Index) = StringTable.GetString(2885)
+                     SummaryStatistic(Index) = StringTable.ReadString(2885)
                   End If
 
                Case Else
@@ -221,12 +221,12 @@ FatalHandler:
                   If Decimals >= 0 And Decimals <= 9 Then
                      Select Case Decimals
                         Case 0
-                           SummaryStatistic(Index) = New String("#"c, 9) & StringTable.GetString(5922)
+                           SummaryStatistic(Index) = New String("#"c, 9) & StringTable.ReadString(5922)
                         Case Else
-                           SummaryStatistic(Index) = New String("#"c, 9) & StringTable.GetString(260363) & New String("0"c, Decimals)
+                           SummaryStatistic(Index) = New String("#"c, 9) & StringTable.ReadString(260363) & New String("0"c, Decimals)
                      End Select
                   Else
-                     SummaryStatistic(Index) = StringTable.GetString(181898)
+                     SummaryStatistic(Index) = StringTable.ReadString(181898)
                   End If
             End Select
          Next

@@ -13,11 +13,11 @@ Partial Public NotInheritable Class BarChartFrm
 		GetPanelNC6().Left = GetPanelNC5().Left
 		Select Case Chart.BarS.BarOrDot
 			Case Enums._BarOrDot.Bar
-				GetFirstHeadingUnderline().LabelText = StringTable.GetString(66896)
+				GetFirstHeadingUnderline().LabelText = StringTable.ReadString(66896)
 				GetPanelNC6().Visible = False
 				GetPanelNC5().Visible = True
 			Case Enums._BarOrDot.Dot
-				GetFirstHeadingUnderline().LabelText = StringTable.GetString(9382)
+				GetFirstHeadingUnderline().LabelText = StringTable.ReadString(9382)
 				GetPanelNC5().Visible = False
 				GetPanelNC6().Visible = True
 		End Select
@@ -85,55 +85,55 @@ Partial Public NotInheritable Class BarChartFrm
 	Private Sub UpdateCaptions()
 		Select Case Chart.PlotType
 			Case BarChartRenderer.PlotKind.Extended
-				_textA = StringTable.GetString(83342)
+				_textA = StringTable.ReadString(83342)
 				_textB = _textA
-				_textC = StringTable.GetString(89653)
-				_textD = StringTable.GetString(89668)
+				_textC = StringTable.ReadString(89653)
+				_textD = StringTable.ReadString(89668)
 				If Chart.NumFactors = 1 Then
-					_textE = StringTable.GetString(81210)
-					_textF = StringTable.GetString(81333)
+					_textE = StringTable.ReadString(81210)
+					_textF = StringTable.ReadString(81333)
 				Else
-					_textE = StringTable.GetString(81378)
-					_textF = StringTable.GetString(81576)
+					_textE = StringTable.ReadString(81378)
+					_textF = StringTable.ReadString(81576)
 				End If
-				_textH = StringTable.GetString(89683)
-				_textG = StringTable.GetString(81754)
+				_textH = StringTable.ReadString(89683)
+				_textG = StringTable.ReadString(81754)
 
 			Case BarChartRenderer.PlotKind.Paired, BarChartRenderer.PlotKind.Combined
-				_textA = StringTable.GetString(89746)
+				_textA = StringTable.ReadString(89746)
 				_textB = _textA
-				_textC = StringTable.GetString(89653)
-				_textD = StringTable.GetString(89668)
+				_textC = StringTable.ReadString(89653)
+				_textD = StringTable.ReadString(89668)
 				If Chart.NumFactors = 1 Then
-					_textE = StringTable.GetString(81897)
-					_textF = StringTable.GetString(82107)
+					_textE = StringTable.ReadString(81897)
+					_textF = StringTable.ReadString(82107)
 				Else
-					_textE = StringTable.GetString(82160)
-					_textF = StringTable.GetString(82448)
+					_textE = StringTable.ReadString(82160)
+					_textF = StringTable.ReadString(82448)
 				End If
-				_textH = StringTable.GetString(89683)
-				_textG = StringTable.GetString(89767)
+				_textH = StringTable.ReadString(89683)
+				_textG = StringTable.ReadString(89767)
 
 			Case BarChartRenderer.PlotKind.Grouped
-				_textA = StringTable.GetString(89850)
-				_textB = StringTable.GetString(82606)
-				_textC = StringTable.GetString(82631)
-				_textD = StringTable.GetString(82646)
+				_textA = StringTable.ReadString(89850)
+				_textB = StringTable.ReadString(82606)
+				_textC = StringTable.ReadString(82631)
+				_textD = StringTable.ReadString(82646)
 				If Chart.NumFactors = 1 Then
-					_textE = StringTable.GetString(82661)
-					_textF = StringTable.GetString(81333)
+					_textE = StringTable.ReadString(82661)
+					_textF = StringTable.ReadString(81333)
 				Else
-					_textE = StringTable.GetString(82774)
-					_textF = StringTable.GetString(81576)
+					_textE = StringTable.ReadString(82774)
+					_textF = StringTable.ReadString(81576)
 				End If
-				_textH = StringTable.GetString(89683)
-				_textG = StringTable.GetString(89899)
+				_textH = StringTable.ReadString(89683)
+				_textG = StringTable.ReadString(89899)
 		End Select
 
 		' The caption suffix depends on the factor count: one string for a single factor, another
 		' for two.
-		Me.Text = _textA & StringTable.GetString(82976) & If(Chart.NumFactors = 1, StringTable.GetString(83042), StringTable.GetString(82997))
-		GetFifthMenuItem().Text = _textA & StringTable.GetString(83085)
+		Me.Text = _textA & StringTable.ReadString(82976) & If(Chart.NumFactors = 1, StringTable.ReadString(83042), StringTable.ReadString(82997))
+		GetFifthMenuItem().Text = _textA & StringTable.ReadString(83085)
 	End Sub
 
 	''' <summary>
@@ -203,7 +203,7 @@ Partial Public NotInheritable Class BarChartFrm
 		ii = 1
 		For i As Integer = ii To Chart.NumLines
 			incrOn = Chart.Line(i).Active <> 0s
-			Dim BCT = GetCheckedListBox098().Items.Add(StringTable.GetString(62018) & i.ToString, incrOn)
+			Dim BCT = GetCheckedListBox098().Items.Add(StringTable.ReadString(62018) & i.ToString, incrOn)
 		Next i
 
 		' _flagB is True only while this method sets the selection, so a handler can tell this
@@ -230,7 +230,7 @@ Partial Public NotInheritable Class BarChartFrm
 				Else
 					legOn = True
 				End If
-				Dim BCT = GetCheckedListBox092().Items.Add(StringTable.GetString(62018) & ii.ToString, legOn)
+				Dim BCT = GetCheckedListBox092().Items.Add(StringTable.ReadString(62018) & ii.ToString, legOn)
 			End If
 		Next ii
 		' Legend labels past NumLines are reference line labels. They are always listed, after the
@@ -267,9 +267,9 @@ Partial Public NotInheritable Class BarChartFrm
 		GetCheckedListBox094().Items.Clear()
 		Dim fillStr As String
 		If Chart.NumFactors = 1 Then
-			fillStr = StringTable.GetString(62041)
+			fillStr = StringTable.ReadString(62041)
 		Else
-			fillStr = StringTable.GetString(83098)
+			fillStr = StringTable.ReadString(83098)
 		End If
 
 		Dim groupLab As Boolean
@@ -296,7 +296,7 @@ Partial Public NotInheritable Class BarChartFrm
 		Dim Extra1 As Boolean
 		For m As Integer = 1 To Chart.ExtraSymbols.NumGroups
 			Extra1 = Chart.ExtraSymbols.Ref(m).Active <> 0s
-			Dim BCT = GetCheckedListBox100().Items.Add(StringTable.GetString(62054) & m.ToString, Extra1)
+			Dim BCT = GetCheckedListBox100().Items.Add(StringTable.ReadString(62054) & m.ToString, Extra1)
 		Next m
 		Dim y = SpecialFunctions.Add(d - 1, 0)
 		GetCheckedListBox100().SelectedIndex = y
@@ -318,7 +318,7 @@ Partial Public NotInheritable Class BarChartFrm
 				Else
 					extraRefOn = True
 				End If
-				Dim BCT = GetCheckedListControl28().Items.Add(StringTable.GetString(62054) & jj.ToString, extraRefOn)
+				Dim BCT = GetCheckedListControl28().Items.Add(StringTable.ReadString(62054) & jj.ToString, extraRefOn)
 			End If
 		Next jj
 

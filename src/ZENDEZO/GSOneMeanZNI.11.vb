@@ -98,7 +98,7 @@ Namespace ZENDEZO
                         ' A progress note is written every 1000 replicates, so runs with Right
                         ' below 1000 show none.
                         If INP Mod 1000 = 0 Then
-                            StyleMapper.AppendLine(_panelFrm.RichTextBox_Notes, StringTable.GetString(1124510) & INP.ToString() & StringTable.GetString(49839) & Right.ToString() & StringTable.GetString(37224))
+                            StyleMapper.AppendLine(_panelFrm.RichTextBox_Notes, StringTable.ReadString(1124510) & INP.ToString() & StringTable.ReadString(49839) & Right.ToString() & StringTable.ReadString(37224))
                         End If
 
                         ' The array is re-created for every replicate. The observed prefix is
@@ -211,29 +211,29 @@ Namespace ZENDEZO
                         If RunCount = 0 Or HeaderShown = 0 Then
 
                             HeaderShown = 1
-                            AutoReportModule.SetReportTitleOnly(StringTable.GetString(1124535) & ListSamples.FormatNumberValue(Looks(D).Del(K).Delta, StringTable.GetString(181898)), 0, ReportSink)
-                            AutoReportModule.AppendFormattedNumber(StringTable.GetString(1124598), 0, ListSamples.FormatNumberValue(Right, 0), 0, ReportSink, 3)
-                            AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(Ratio, IsValid, StringTable.GetString(532631)), 0, ReportSink, 3)
+                            AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(Looks(D).Del(K).Delta, StringTable.ReadString(181898)), 0, ReportSink)
+                            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(Right, 0), 0, ReportSink, 3)
+                            AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(Ratio, IsValid, StringTable.ReadString(532631)), 0, ReportSink, 3)
                             PlotFrameLayout.AddBindingRules(Looks(0), ReportSink)
                             PlotFrameLayout.WriteDesignNotes(Version, Looks(0), ReportSink)
-                            AutoReportModule.AppendFormattedNumber(StringTable.GetString(1118624), 0, Looks(0).AltHypoStr, 0, ReportSink, 3)
-                            AutoReportModule.AppendFormattedNumber(StringTable.GetString(734329), 0, Looks(0).NIM, 0, ReportSink, 3)
+                            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1118624), 0, Looks(0).AltHypoStr, 0, ReportSink, 3)
+                            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(734329), 0, Looks(0).NIM, 0, ReportSink, 3)
                             If K = 2 Then
                                 If D > 0 Then
-                                    AutoReportModule.AppendFormattedNumber(StringTable.GetString(814453), 0, ListSamples.FormatNumberValue(Looks(D).M1.Mean, StringTable.GetString(181898)), 0, ReportSink, 3)
-                                    AutoReportModule.AppendFormattedNumber(StringTable.GetString(814458), 0, ListSamples.FormatNumberValue(Looks(D).M2.Mean, StringTable.GetString(181898)), 0, ReportSink, 3)
-                                    AutoReportModule.AppendFormattedNumber(StringTable.GetString(1124643), 0, ListSamples.FormatNumberValue(Looks(D).Del(K).Delta, StringTable.GetString(181898)), 0, ReportSink, 3)
+                                    AutoReportModule.AppendFormattedNumber(StringTable.ReadString(814453), 0, ListSamples.FormatNumberValue(Looks(D).M1.Mean, StringTable.ReadString(181898)), 0, ReportSink, 3)
+                                    AutoReportModule.AppendFormattedNumber(StringTable.ReadString(814458), 0, ListSamples.FormatNumberValue(Looks(D).M2.Mean, StringTable.ReadString(181898)), 0, ReportSink, 3)
+                                    AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124643), 0, ListSamples.FormatNumberValue(Looks(D).Del(K).Delta, StringTable.ReadString(181898)), 0, ReportSink, 3)
                                 Else
-                                    AutoReportModule.AppendFormattedNumber(StringTable.GetString(814453), 0, Looks(0).Del(K).M1, 0, ReportSink, 3)
-                                    AutoReportModule.AppendFormattedNumber(StringTable.GetString(814458), 0, Looks(0).Del(K).M2, 0, ReportSink, 3)
-                                    AutoReportModule.AppendFormattedNumber(StringTable.GetString(1124643), 0, Looks(0).Del(K).Delta, 0, ReportSink, 3)
+                                    AutoReportModule.AppendFormattedNumber(StringTable.ReadString(814453), 0, Looks(0).Del(K).M1, 0, ReportSink, 3)
+                                    AutoReportModule.AppendFormattedNumber(StringTable.ReadString(814458), 0, Looks(0).Del(K).M2, 0, ReportSink, 3)
+                                    AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124643), 0, Looks(0).Del(K).Delta, 0, ReportSink, 3)
                                 End If
                             Else
-                                AutoReportModule.AppendFormattedNumber(StringTable.GetString(814453), 0, Looks(0).Del(K).M1, 0, ReportSink, 3)
-                                AutoReportModule.AppendFormattedNumber(StringTable.GetString(814458), 0, Looks(0).Del(K).M2, 0, ReportSink, 3)
-                                AutoReportModule.AppendFormattedNumber(StringTable.GetString(1124643), 0, Looks(0).Del(K).Delta, 0, ReportSink, 3)
+                                AutoReportModule.AppendFormattedNumber(StringTable.ReadString(814453), 0, Looks(0).Del(K).M1, 0, ReportSink, 3)
+                                AutoReportModule.AppendFormattedNumber(StringTable.ReadString(814458), 0, Looks(0).Del(K).M2, 0, ReportSink, 3)
+                                AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124643), 0, Looks(0).Del(K).Delta, 0, ReportSink, 3)
                             End If
-                            AutoReportModule.AppendFormattedNumber(StringTable.GetString(814512), 0, _meanType.Sigma1(0), 0, ReportSink, 3)
+                            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(814512), 0, _meanType.Sigma1(0), 0, ReportSink, 3)
                             ' The column headings for each GSDesign must line up with the
                             ' AppendValues call in the matching Case of the row loop. That means 5
                             ' columns for design 1, 7 for designs 2, 3, 4 and 7, and 11 for
@@ -241,8 +241,8 @@ Namespace ZENDEZO
                             Select Case Looks(0).GSDesign
 
                                 Case 1
-                                    AutoReportModule.Invoke("", 0, "", 0, StringTable.GetString(585205), 0, StringTable.GetString(184868), 0, StringTable.GetString(905604), 0, ReportSink)
-                                    AutoReportModule.Invoke(StringTable.GetString(193426), 0, StringTable.GetString(193410), 0, StringTable.GetString(294819), 0, StringTable.GetString(905604), 0, StringTable.GetString(305858), 0, ReportSink)
+                                    AutoReportModule.Invoke("", 0, "", 0, StringTable.ReadString(585205), 0, StringTable.ReadString(184868), 0, StringTable.ReadString(905604), 0, ReportSink)
+                                    AutoReportModule.Invoke(StringTable.ReadString(193426), 0, StringTable.ReadString(193410), 0, StringTable.ReadString(294819), 0, StringTable.ReadString(905604), 0, StringTable.ReadString(305858), 0, ReportSink)
 
                                 Case 2, 3
                                     If Looks(0).GSDesign = 2 Then
@@ -253,12 +253,12 @@ Namespace ZENDEZO
                                         ' is made before this point.
                                         Looks(0).AlternativeHypo = 2
                                     End If
-                                    AutoReportModule.Invoke("", 0, "", 0, StringTable.GetString(585205), 0, StringTable.GetString(1124648), 0, "", 0, StringTable.GetString(1124685), 0, ReportSink)
-                                    AutoReportModule.Invoke(StringTable.GetString(193426), 0, StringTable.GetString(193410), 0, StringTable.GetString(294819), 0, StringTable.GetString(905604), 0, StringTable.GetString(305858), 0, StringTable.GetString(905604), 0, StringTable.GetString(305858), 0, ReportSink)
+                                    AutoReportModule.Invoke("", 0, "", 0, StringTable.ReadString(585205), 0, StringTable.ReadString(1124648), 0, "", 0, StringTable.ReadString(1124685), 0, ReportSink)
+                                    AutoReportModule.Invoke(StringTable.ReadString(193426), 0, StringTable.ReadString(193410), 0, StringTable.ReadString(294819), 0, StringTable.ReadString(905604), 0, StringTable.ReadString(305858), 0, StringTable.ReadString(905604), 0, StringTable.ReadString(305858), 0, ReportSink)
 
                                 Case 4
-                                    AutoReportModule.Invoke("", 0, "", 0, StringTable.GetString(585205), 0, StringTable.GetString(1124722), 0, "", 0, StringTable.GetString(1124755), 0, ReportSink)
-                                    AutoReportModule.Invoke(StringTable.GetString(193426), 0, StringTable.GetString(193410), 0, StringTable.GetString(294819), 0, StringTable.GetString(905604), 0, StringTable.GetString(305858), 0, StringTable.GetString(905604), 0, StringTable.GetString(305858), 0, ReportSink)
+                                    AutoReportModule.Invoke("", 0, "", 0, StringTable.ReadString(585205), 0, StringTable.ReadString(1124722), 0, "", 0, StringTable.ReadString(1124755), 0, ReportSink)
+                                    AutoReportModule.Invoke(StringTable.ReadString(193426), 0, StringTable.ReadString(193410), 0, StringTable.ReadString(294819), 0, StringTable.ReadString(905604), 0, StringTable.ReadString(305858), 0, StringTable.ReadString(905604), 0, StringTable.ReadString(305858), 0, ReportSink)
 
                                 Case 5, 6
                                     ' Design 5 forces AlternativeHypo to 2 in Looks(0), with the
@@ -270,20 +270,20 @@ Namespace ZENDEZO
                                     ' AlternativeHypo. The order of the value columns written per
                                     ' row does not change.
                                     If Looks(0).AlternativeHypo = 2 Then
-                                        AutoReportModule.Invoke("", 0, "", 0, "", 0, StringTable.GetString(1124788), 0, "", 0, "", 0, "", 0, StringTable.GetString(1124825), 0, ReportSink)
+                                        AutoReportModule.Invoke("", 0, "", 0, "", 0, StringTable.ReadString(1124788), 0, "", 0, "", 0, "", 0, StringTable.ReadString(1124825), 0, ReportSink)
                                     Else
-                                        AutoReportModule.Invoke("", 0, "", 0, "", 0, StringTable.GetString(1124825), 0, "", 0, "", 0, "", 0, StringTable.GetString(1124788), 0, ReportSink)
+                                        AutoReportModule.Invoke("", 0, "", 0, "", 0, StringTable.ReadString(1124825), 0, "", 0, "", 0, "", 0, StringTable.ReadString(1124788), 0, ReportSink)
                                     End If
-                                    AutoReportModule.InvokeWithArguments("", 0, "", 0, StringTable.GetString(585205), 0, StringTable.GetString(1124862), 0, "", 0, StringTable.GetString(1124913), 0, "", 0, StringTable.GetString(1124964), 0, "", 0, StringTable.GetString(1125015), 0, ReportSink)
-                                    AutoReportModule.InvokeWithArguments(StringTable.GetString(193426), 0, StringTable.GetString(193410), 0, StringTable.GetString(294819), 0, _
-                                        StringTable.GetString(1125066), 0, StringTable.GetString(825929), 0, _
-                                        StringTable.GetString(1125066), 0, StringTable.GetString(825929), 0, _
-                                        StringTable.GetString(1125066), 0, StringTable.GetString(825929), 0, _
-                                        StringTable.GetString(1125066), 0, StringTable.GetString(825929), 0, ReportSink)
+                                    AutoReportModule.InvokeWithArguments("", 0, "", 0, StringTable.ReadString(585205), 0, StringTable.ReadString(1124862), 0, "", 0, StringTable.ReadString(1124913), 0, "", 0, StringTable.ReadString(1124964), 0, "", 0, StringTable.ReadString(1125015), 0, ReportSink)
+                                    AutoReportModule.InvokeWithArguments(StringTable.ReadString(193426), 0, StringTable.ReadString(193410), 0, StringTable.ReadString(294819), 0, _
+                                        StringTable.ReadString(1125066), 0, StringTable.ReadString(825929), 0, _
+                                        StringTable.ReadString(1125066), 0, StringTable.ReadString(825929), 0, _
+                                        StringTable.ReadString(1125066), 0, StringTable.ReadString(825929), 0, _
+                                        StringTable.ReadString(1125066), 0, StringTable.ReadString(825929), 0, ReportSink)
 
                                 Case 7
-                                    AutoReportModule.Invoke("", 0, "", 0, StringTable.GetString(585205), 0, StringTable.GetString(1124722), 0, "", 0, StringTable.GetString(1124755), 0, ReportSink)
-                                    AutoReportModule.Invoke(StringTable.GetString(193426), 0, StringTable.GetString(193410), 0, StringTable.GetString(294819), 0, StringTable.GetString(905604), 0, StringTable.GetString(305858), 0, StringTable.GetString(905604), 0, StringTable.GetString(305858), 0, ReportSink)
+                                    AutoReportModule.Invoke("", 0, "", 0, StringTable.ReadString(585205), 0, StringTable.ReadString(1124722), 0, "", 0, StringTable.ReadString(1124755), 0, ReportSink)
+                                    AutoReportModule.Invoke(StringTable.ReadString(193426), 0, StringTable.ReadString(193410), 0, StringTable.ReadString(294819), 0, StringTable.ReadString(905604), 0, StringTable.ReadString(305858), 0, StringTable.ReadString(905604), 0, StringTable.ReadString(305858), 0, ReportSink)
 
                                 Case 8, 9
                                     ' Design 8 forces AlternativeHypo to 2 exactly as designs 2
@@ -292,16 +292,16 @@ Namespace ZENDEZO
                                         Looks(0).AlternativeHypo = 2
                                     End If
                                     If Looks(0).AlternativeHypo = 2 Then
-                                        AutoReportModule.Invoke("", 0, "", 0, "", 0, StringTable.GetString(1124788), 0, "", 0, "", 0, "", 0, StringTable.GetString(1124825), 0, ReportSink)
+                                        AutoReportModule.Invoke("", 0, "", 0, "", 0, StringTable.ReadString(1124788), 0, "", 0, "", 0, "", 0, StringTable.ReadString(1124825), 0, ReportSink)
                                     Else
-                                        AutoReportModule.Invoke("", 0, "", 0, "", 0, StringTable.GetString(1124825), 0, "", 0, "", 0, "", 0, StringTable.GetString(1124788), 0, ReportSink)
+                                        AutoReportModule.Invoke("", 0, "", 0, "", 0, StringTable.ReadString(1124825), 0, "", 0, "", 0, "", 0, StringTable.ReadString(1124788), 0, ReportSink)
                                     End If
-                                    AutoReportModule.InvokeWithArguments("", 0, "", 0, StringTable.GetString(585205), 0, StringTable.GetString(1124862), 0, "", 0, StringTable.GetString(1124913), 0, "", 0, StringTable.GetString(1124964), 0, "", 0, StringTable.GetString(1125015), 0, ReportSink)
-                                    AutoReportModule.InvokeWithArguments(StringTable.GetString(193426), 0, StringTable.GetString(193410), 0, StringTable.GetString(294819), 0, _
-                                        StringTable.GetString(1125066), 0, StringTable.GetString(825929), 0, _
-                                        StringTable.GetString(1125066), 0, StringTable.GetString(825929), 0, _
-                                        StringTable.GetString(1125066), 0, StringTable.GetString(825929), 0, _
-                                        StringTable.GetString(1125066), 0, StringTable.GetString(825929), 0, ReportSink)
+                                    AutoReportModule.InvokeWithArguments("", 0, "", 0, StringTable.ReadString(585205), 0, StringTable.ReadString(1124862), 0, "", 0, StringTable.ReadString(1124913), 0, "", 0, StringTable.ReadString(1124964), 0, "", 0, StringTable.ReadString(1125015), 0, ReportSink)
+                                    AutoReportModule.InvokeWithArguments(StringTable.ReadString(193426), 0, StringTable.ReadString(193410), 0, StringTable.ReadString(294819), 0, _
+                                        StringTable.ReadString(1125066), 0, StringTable.ReadString(825929), 0, _
+                                        StringTable.ReadString(1125066), 0, StringTable.ReadString(825929), 0, _
+                                        StringTable.ReadString(1125066), 0, StringTable.ReadString(825929), 0, _
+                                        StringTable.ReadString(1125066), 0, StringTable.ReadString(825929), 0, ReportSink)
 
                             End Select
 
@@ -316,7 +316,7 @@ Namespace ZENDEZO
                             ' Looks after D get a marker prefix on their sample size, which
                             ' separates them from looks already done.
                             If Row > D Then
-                                StrSample = StringTable.GetString(195739)
+                                StrSample = StringTable.ReadString(195739)
                             Else
                                 StrSample = ""
                             End If
@@ -1066,9 +1066,9 @@ Namespace ZENDEZO
 
                     ' A footer closes each delta table.
                     If D < LookCount Then
-                        AutoReportModule.AddFooterText(StringTable.GetString(1125073), 0, ReportSink, 0)
+                        AutoReportModule.AddFooterText(StringTable.ReadString(1125073), 0, ReportSink, 0)
                     ElseIf D = LookCount And LookCount = _completedStages Then
-                        AutoReportModule.AddFooterText(StringTable.GetString(1125261), 0, ReportSink, 0)
+                        AutoReportModule.AddFooterText(StringTable.ReadString(1125261), 0, ReportSink, 0)
                     End If
 
                     ' This is applied once per delta, so each table is laid out as its own block.
@@ -1095,25 +1095,25 @@ Namespace ZENDEZO
                             ' For delta 2 the title uses the final observed difference M1.Mean -
                             ' M2.Mean. For example, 10.4 and 10.1 give 0.3. Other deltas use their
                             ' stored Delta.
-                            AutoReportModule.SetReportTitleOnly(StringTable.GetString(1124535) & ListSamples.FormatNumberValue(Looks(LookCount).M1.Mean - Looks(LookCount).M2.Mean, StringTable.GetString(181898)), 0, ReportSink)
+                            AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(Looks(LookCount).M1.Mean - Looks(LookCount).M2.Mean, StringTable.ReadString(181898)), 0, ReportSink)
                         Else
-                            AutoReportModule.SetReportTitleOnly(StringTable.GetString(1124535) & ListSamples.FormatNumberValue(Looks(D).Del(K).Delta, StringTable.GetString(181898)), 0, ReportSink)
+                            AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(Looks(D).Del(K).Delta, StringTable.ReadString(181898)), 0, ReportSink)
                         End If
                         ' Nothing is simulated here, so the replicates field shows a fixed string
                         ' instead of a count.
-                        AutoReportModule.AppendFormattedNumber(StringTable.GetString(1124598), 0, StringTable.GetString(167297), 0, ReportSink, 3)
-                        AutoReportModule.AppendFormattedNumber(StringTable.GetString(1118624), 0, Looks(0).AltHypoStr, 0, ReportSink, 3)
-                        AutoReportModule.AppendFormattedNumber(StringTable.GetString(734329), 0, Looks(0).NIM, 0, ReportSink, 3)
+                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, StringTable.ReadString(167297), 0, ReportSink, 3)
+                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1118624), 0, Looks(0).AltHypoStr, 0, ReportSink, 3)
+                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(734329), 0, Looks(0).NIM, 0, ReportSink, 3)
                         ' For delta 2, means and difference come from the final-look data. Other
                         ' deltas report the design values from Looks(0).
                         If K = 2 Then
-                            AutoReportModule.AppendFormattedNumber(StringTable.GetString(814453), 0, ListSamples.FormatNumberValue(Looks(LookCount).M1.Mean, StringTable.GetString(181898)), 0, ReportSink, 3)
-                            AutoReportModule.AppendFormattedNumber(StringTable.GetString(814458), 0, ListSamples.FormatNumberValue(Looks(LookCount).M2.Mean, StringTable.GetString(181898)), 0, ReportSink, 3)
-                            AutoReportModule.AppendFormattedNumber(StringTable.GetString(618469), 0, ListSamples.FormatNumberValue(Looks(LookCount).M1.Mean - Looks(LookCount).M2.Mean, StringTable.GetString(181898)), 0, ReportSink, 3)
+                            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(814453), 0, ListSamples.FormatNumberValue(Looks(LookCount).M1.Mean, StringTable.ReadString(181898)), 0, ReportSink, 3)
+                            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(814458), 0, ListSamples.FormatNumberValue(Looks(LookCount).M2.Mean, StringTable.ReadString(181898)), 0, ReportSink, 3)
+                            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(618469), 0, ListSamples.FormatNumberValue(Looks(LookCount).M1.Mean - Looks(LookCount).M2.Mean, StringTable.ReadString(181898)), 0, ReportSink, 3)
                         Else
-                            AutoReportModule.AppendFormattedNumber(StringTable.GetString(814453), 0, Looks(0).Del(K).M1, 0, ReportSink, 3)
-                            AutoReportModule.AppendFormattedNumber(StringTable.GetString(814458), 0, Looks(0).Del(K).M2, 0, ReportSink, 3)
-                            AutoReportModule.AppendFormattedNumber(StringTable.GetString(618469), 0, Looks(0).Del(K).Delta, 0, ReportSink, 3)
+                            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(814453), 0, Looks(0).Del(K).M1, 0, ReportSink, 3)
+                            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(814458), 0, Looks(0).Del(K).M2, 0, ReportSink, 3)
+                            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(618469), 0, Looks(0).Del(K).Delta, 0, ReportSink, 3)
                         End If
 
                     End If
@@ -1121,7 +1121,7 @@ Namespace ZENDEZO
                     AutoReportModule.AppendFormattedNumber("", 0, ReportSink, 3)
                     ' This writes the same closing text used as the footer for a finished trial in
                     ' the simulation branch.
-                    AutoReportModule.AppendFormattedNumber(StringTable.GetString(1125261), 0, ReportSink, 3)
+                    AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1125261), 0, ReportSink, 3)
                     AutoReportModule.ApplyKeepTogetherLayout(ReportSink, MatrixPrintHelpers.Defaults.Center, True, "", "", AutoReportModule.BlockKind.Default2, _
                         Enums._Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
                 Next K

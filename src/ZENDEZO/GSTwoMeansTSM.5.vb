@@ -33,10 +33,10 @@ Partial Public NotInheritable Class GSTwoMeansTSM
 
                 jj = 1
                 ' The report title ends with the look number p1.
-                AutoReportModule.SetReportTitleOnly(StringTable.GetString(1119271) & p1.ToString(), 0, _sheet)
-                AutoReportModule.AppendFormattedNumber(StringTable.GetString(1119230), 0, ListSamples.FormatNumberValue(_looks(p1).InfoMaxVal(p1), _maxValueFormat), 0, _sheet, 3)
-                AutoReportModule.AppendFormattedNumber(StringTable.GetString(1118624), 0, _looks(0).AltHypoStr, 0, _sheet, 3)
-                AutoReportModule.AppendFormattedNumber(StringTable.GetString(734634), 0, _looks(0).SM, 0, _sheet, 3)
+                AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1119271) & p1.ToString(), 0, _sheet)
+                AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1119230), 0, ListSamples.FormatNumberValue(_looks(p1).InfoMaxVal(p1), _maxValueFormat), 0, _sheet, 3)
+                AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1118624), 0, _looks(0).AltHypoStr, 0, _sheet, 3)
+                AutoReportModule.AppendFormattedNumber(StringTable.ReadString(734634), 0, _looks(0).SM, 0, _sheet, 3)
                 PlotFrameLayout.AddBindingRules(_looks(0), _sheet)
 
                 ' Each GSDesign value has its own column count and tab ruler. The ruler and the
@@ -50,38 +50,38 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                         AutoReportModule.SetTabs(rt, 7, 0.5, 1.8, 2.8, 3.9, 4.3, 6.35, 6.9, 0, 1, 1, 1, 0, 0, 0)
                         AutoReportModule.ApplyRulerJustifications(rt, _sheet)
                         'Column Hdr Level 1
-                        AutoReportModule.Invoke("", 0, StringTable.GetString(1119338), 0, StringTable.GetString(184868), 0, StringTable.GetString(193437), 0, _sheet)
+                        AutoReportModule.Invoke("", 0, StringTable.ReadString(1119338), 0, StringTable.ReadString(184868), 0, StringTable.ReadString(193437), 0, _sheet)
                         'Column Hdr Level 2
-                        AutoReportModule.Invoke(StringTable.GetString(193426), 0, StringTable.GetString(294819), 0, StringTable.GetString(905604), 0, StringTable.GetString(230634), 0, StringTable.GetString(831137), 0, _sheet)
+                        AutoReportModule.Invoke(StringTable.ReadString(193426), 0, StringTable.ReadString(294819), 0, StringTable.ReadString(905604), 0, StringTable.ReadString(230634), 0, StringTable.ReadString(831137), 0, _sheet)
                     Case 2, 3
                         ' This writes into _looks(0), so AlternativeHypo = 2 stays in force for
                         ' the rows below and after this method returns.
                         If _looks(0).GSDesign = 2 Then _looks(0).AlternativeHypo = 2
                         'Column Hdr Level 1
-                        AutoReportModule.Invoke("", 0, StringTable.GetString(1119338), 0, StringTable.GetString(1119351), 0, "", 0, StringTable.GetString(193437), 0, _sheet)
+                        AutoReportModule.Invoke("", 0, StringTable.ReadString(1119338), 0, StringTable.ReadString(1119351), 0, "", 0, StringTable.ReadString(193437), 0, _sheet)
                         ' Nine tab positions are followed by nine justification flags, in the same
                         ' order as the columns.
                         AutoReportModule.SetNineTabs(rt, 9, 0.5, 1.7, 2.7, 3.6, 4.7, 5.1, 6.15, 6.35, 7, 0, 1, 1, 1, 1, 0, 0, 0, 0)
                         AutoReportModule.ApplyRulerJustifications(rt, _sheet)
                         'Column Hdr Level 2
-                        AutoReportModule.Invoke(StringTable.GetString(193426), 0, StringTable.GetString(294819), 0, StringTable.GetString(1119388), 0, StringTable.GetString(1119409), 0, StringTable.GetString(230634), 0, StringTable.GetString(831137), 0, _sheet)
+                        AutoReportModule.Invoke(StringTable.ReadString(193426), 0, StringTable.ReadString(294819), 0, StringTable.ReadString(1119388), 0, StringTable.ReadString(1119409), 0, StringTable.ReadString(230634), 0, StringTable.ReadString(831137), 0, _sheet)
                     Case 4
                         'Column Hdr Level 1
-                        AutoReportModule.Invoke("", 0, StringTable.GetString(1119338), 0, StringTable.GetString(1119351), 0, "", 0, StringTable.GetString(193437), 0, _sheet)
+                        AutoReportModule.Invoke("", 0, StringTable.ReadString(1119338), 0, StringTable.ReadString(1119351), 0, "", 0, StringTable.ReadString(193437), 0, _sheet)
                         AutoReportModule.SetNineTabs(rt, 9, 0.5, 1.7, 2.7, 3.6, 4.7, 5.1, 6.15, 6.35, 7, 0, 1, 1, 1, 1, 0, 0, 0, 0)
                         AutoReportModule.ApplyRulerJustifications(rt, _sheet)
                         'Column Hdr Level 2
-                        AutoReportModule.Invoke(StringTable.GetString(193426), 0, StringTable.GetString(294819), 0, StringTable.GetString(184868), 0, StringTable.GetString(184912), 0, StringTable.GetString(230634), 0, StringTable.GetString(831137), 0, _sheet)
+                        AutoReportModule.Invoke(StringTable.ReadString(193426), 0, StringTable.ReadString(294819), 0, StringTable.ReadString(184868), 0, StringTable.ReadString(184912), 0, StringTable.ReadString(230634), 0, StringTable.ReadString(831137), 0, _sheet)
                     Case 5, 6
                         If _looks(0).GSDesign = 5 Then _looks(0).AlternativeHypo = 2
                         'Column Hdr Level 1
-                        AutoReportModule.Invoke("", 0, "", 0, StringTable.GetString(1119430), 0, _sheet)
+                        AutoReportModule.Invoke("", 0, "", 0, StringTable.ReadString(1119430), 0, _sheet)
                         ' The order of the two level-1 headings depends on AlternativeHypo. The
                         ' row columns are always filled in the order BE, BFE, BH, BFH.
                         If _looks(0).AlternativeHypo = 2 Then
-                            AutoReportModule.Invoke("", 0, StringTable.GetString(1119338), 0, StringTable.GetString(1119467), 0, "", 0, StringTable.GetString(1119518), 0, "", 0, StringTable.GetString(193437), 0, _sheet)
+                            AutoReportModule.Invoke("", 0, StringTable.ReadString(1119338), 0, StringTable.ReadString(1119467), 0, "", 0, StringTable.ReadString(1119518), 0, "", 0, StringTable.ReadString(193437), 0, _sheet)
                         Else
-                            AutoReportModule.Invoke("", 0, StringTable.GetString(1119338), 0, StringTable.GetString(1119518), 0, "", 0, StringTable.GetString(1119467), 0, "", 0, StringTable.GetString(193437), 0, _sheet)
+                            AutoReportModule.Invoke("", 0, StringTable.ReadString(1119338), 0, StringTable.ReadString(1119518), 0, "", 0, StringTable.ReadString(1119467), 0, "", 0, StringTable.ReadString(193437), 0, _sheet)
                         End If
 
                         ' These positions are narrower than in the two-boundary designs, so that
@@ -89,28 +89,28 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                         AutoReportModule.SetNineTabs(rt, 9, 0.5, 1.55, 2.5, 3.4, 4.3, 5.2, 6.15, 6.35, 7, 0, 1, 1, 1, 1, 1, 1, 0, 0)
                         AutoReportModule.ApplyRulerJustifications(rt, _sheet)
                         'Column Hdr Level 2
-                        AutoReportModule.Invoke(StringTable.GetString(193426), 0, StringTable.GetString(294819), 0, StringTable.GetString(1119388), 0, StringTable.GetString(1119569), 0, StringTable.GetString(1119409), 0, StringTable.GetString(1119590), 0, StringTable.GetString(230634), 0, StringTable.GetString(831137), 0, _sheet)
+                        AutoReportModule.Invoke(StringTable.ReadString(193426), 0, StringTable.ReadString(294819), 0, StringTable.ReadString(1119388), 0, StringTable.ReadString(1119569), 0, StringTable.ReadString(1119409), 0, StringTable.ReadString(1119590), 0, StringTable.ReadString(230634), 0, StringTable.ReadString(831137), 0, _sheet)
                     Case 7
                         'Column Hdr Level 1
-                        AutoReportModule.Invoke("", 0, StringTable.GetString(1119338), 0, StringTable.GetString(1119351), 0, "", 0, StringTable.GetString(193437), 0, _sheet)
+                        AutoReportModule.Invoke("", 0, StringTable.ReadString(1119338), 0, StringTable.ReadString(1119351), 0, "", 0, StringTable.ReadString(193437), 0, _sheet)
                         AutoReportModule.SetNineTabs(rt, 9, 0.5, 1.7, 2.7, 3.6, 4.7, 5.1, 6.15, 6.35, 7, 0, 1, 1, 1, 1, 0, 0, 0, 0)
                         AutoReportModule.ApplyRulerJustifications(rt, _sheet)
                         'Column Hdr Level 2
-                        AutoReportModule.Invoke(StringTable.GetString(193426), 0, StringTable.GetString(294819), 0, StringTable.GetString(184868), 0, StringTable.GetString(184912), 0, StringTable.GetString(230634), 0, StringTable.GetString(831137), 0, _sheet)
+                        AutoReportModule.Invoke(StringTable.ReadString(193426), 0, StringTable.ReadString(294819), 0, StringTable.ReadString(184868), 0, StringTable.ReadString(184912), 0, StringTable.ReadString(230634), 0, StringTable.ReadString(831137), 0, _sheet)
                     Case 8, 9
                         If _looks(0).GSDesign = 8 Then _looks(0).AlternativeHypo = 2
                         'Column Hdr Level 1
-                        AutoReportModule.Invoke("", 0, "", 0, StringTable.GetString(1119430), 0, _sheet)
+                        AutoReportModule.Invoke("", 0, "", 0, StringTable.ReadString(1119430), 0, _sheet)
                         If _looks(0).AlternativeHypo = 2 Then
-                            AutoReportModule.Invoke("", 0, StringTable.GetString(1119338), 0, StringTable.GetString(1119467), 0, "", 0, StringTable.GetString(1119518), 0, "", 0, StringTable.GetString(193437), 0, _sheet)
+                            AutoReportModule.Invoke("", 0, StringTable.ReadString(1119338), 0, StringTable.ReadString(1119467), 0, "", 0, StringTable.ReadString(1119518), 0, "", 0, StringTable.ReadString(193437), 0, _sheet)
                         Else
-                            AutoReportModule.Invoke("", 0, StringTable.GetString(1119338), 0, StringTable.GetString(1119518), 0, "", 0, StringTable.GetString(1119467), 0, "", 0, StringTable.GetString(193437), 0, _sheet)
+                            AutoReportModule.Invoke("", 0, StringTable.ReadString(1119338), 0, StringTable.ReadString(1119518), 0, "", 0, StringTable.ReadString(1119467), 0, "", 0, StringTable.ReadString(193437), 0, _sheet)
                         End If
 
                         AutoReportModule.SetNineTabs(rt, 9, 0.5, 1.55, 2.5, 3.4, 4.3, 5.2, 6.15, 6.35, 7, 0, 1, 1, 1, 1, 1, 1, 0, 0)
                         AutoReportModule.ApplyRulerJustifications(rt, _sheet)
                         'Column Hdr Level 2
-                        AutoReportModule.Invoke(StringTable.GetString(193426), 0, StringTable.GetString(294819), 0, StringTable.GetString(1119388), 0, StringTable.GetString(1119569), 0, StringTable.GetString(1119409), 0, StringTable.GetString(1119590), 0, StringTable.GetString(230634), 0, StringTable.GetString(831137), 0, _sheet)
+                        AutoReportModule.Invoke(StringTable.ReadString(193426), 0, StringTable.ReadString(294819), 0, StringTable.ReadString(1119388), 0, StringTable.ReadString(1119569), 0, StringTable.ReadString(1119409), 0, StringTable.ReadString(1119590), 0, StringTable.ReadString(230634), 0, StringTable.ReadString(831137), 0, _sheet)
                 End Select
             End If
             j = j + 1
@@ -118,7 +118,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
             ' every look is complete. This is the same condition under which the footer below is
             ' written.
             If p1 = _groupCount And z = _groupCount And _groupCount = _completedLooks Then
-                q = StringTable.GetString(195739)
+                q = StringTable.ReadString(195739)
             Else : q = ""
             End If
             ' ReDim without Preserve empties the array for each row. Cells that are skipped, such
@@ -147,14 +147,14 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                         _rowValues(3) = q & ListSamples.FormatNumberValue(.InfoPropsAct(z), _infoValueFormat)
                         ' This label is the default when the statistic crosses no bound. A missing
                         ' statistic gets an empty decision instead.
-                        b = StringTable.GetString(1119611)
+                        b = StringTable.ReadString(1119611)
                         If _looks(z).Z <> -1.7E+308 Then
                             If _looks(0).AlternativeHypo = 2 Then
                                 ' The decision compares against the bound without TenToMissing,
                                 ' which is applied only to the displayed value.
-                                If _looks(z).Z > ConvertZtoT(.BE.HiBndZ(z), .df(z)) Then b = StringTable.GetString(1119628)
+                                If _looks(z).Z > ConvertZtoT(.BE.HiBndZ(z), .df(z)) Then b = StringTable.ReadString(1119628)
                             Else
-                                If _looks(z).Z < ConvertZtoT(.BE.LoBndZ(z), .df(z)) Then b = StringTable.GetString(1119628)
+                                If _looks(z).Z < ConvertZtoT(.BE.LoBndZ(z), .df(z)) Then b = StringTable.ReadString(1119628)
                             End If
                         Else
                             b = ""
@@ -185,23 +185,23 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                         _rowValues(4) = q & ListSamples.FormatNumberValue(.InfoPropsAct(z), _infoValueFormat)
                         ' Efficacy is tested before the BH bound. If both conditions held, the
                         ' efficacy label would win.
-                        r = StringTable.GetString(1119611)
+                        r = StringTable.ReadString(1119611)
                         If _looks(z).Z <> -1.7E+308 Then
                             If _looks(0).AlternativeHypo = 2 Then
                                 ' On this side the statistic must exceed BE.HiBndZ, and the
                                 ' opposite crossing is checked against BH.LoBndZ.
                                 If _looks(z).Z > ConvertZtoT(.BE.HiBndZ(z), .df(z)) Then
-                                    r = StringTable.GetString(1119679)
+                                    r = StringTable.ReadString(1119679)
                                 ElseIf _looks(z).Z < ConvertZtoT(.BH.LoBndZ(z), .df(z)) Then
-                                    r = StringTable.GetString(1119716)
+                                    r = StringTable.ReadString(1119716)
                                 End If
                             Else
                                 ' This mirrors the upper-side test: efficacy lies below BE.LoBndZ,
                                 ' and the opposite crossing lies above BH.HiBndZ.
                                 If _looks(z).Z < ConvertZtoT(.BE.LoBndZ(z), .df(z)) Then
-                                    r = StringTable.GetString(1119679)
+                                    r = StringTable.ReadString(1119679)
                                 ElseIf _looks(z).Z > ConvertZtoT(.BH.HiBndZ(z), .df(z)) Then
-                                    r = StringTable.GetString(1119716)
+                                    r = StringTable.ReadString(1119716)
                                 End If
                             End If
                         Else
@@ -232,19 +232,19 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                         _rowValues(4) = q & ListSamples.FormatNumberValue(.InfoPropsAct(z), _infoValueFormat)
                         ' Efficacy is tested before BFE, so the efficacy label wins when both are
                         ' crossed.
-                        s = StringTable.GetString(1119611)
+                        s = StringTable.ReadString(1119611)
                         If _looks(z).Z <> -1.7E+308 Then
                             If _looks(0).AlternativeHypo = 2 Then
                                 If _looks(z).Z > ConvertZtoT(.BE.HiBndZ(z), .df(z)) Then
-                                    s = StringTable.GetString(1119753)
+                                    s = StringTable.ReadString(1119753)
                                 ElseIf _looks(z).Z < ConvertZtoT(.BFE.LoBndZ(z), .df(z)) Then
-                                    s = StringTable.GetString(1119786)
+                                    s = StringTable.ReadString(1119786)
                                 End If
                             Else
                                 If _looks(z).Z < ConvertZtoT(.BE.LoBndZ(z), .df(z)) Then
-                                    s = StringTable.GetString(1119753)
+                                    s = StringTable.ReadString(1119753)
                                 ElseIf _looks(z).Z > ConvertZtoT(.BFE.HiBndZ(z), .df(z)) Then
-                                    s = StringTable.GetString(1119786)
+                                    s = StringTable.ReadString(1119786)
                                 End If
                             End If
                         Else
@@ -283,50 +283,50 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                         ' against BH. BH and BE alone are tested last, and only when neither BFH
                         ' nor BFE is crossed. Reordering these tests changes which label wins when
                         ' regions overlap.
-                        t = StringTable.GetString(1119611)
+                        t = StringTable.ReadString(1119611)
                         If _looks(z).Z <> -1.7E+308 Then
                             If _looks(0).AlternativeHypo = 2 Then
                                 If _looks(z).Z > ConvertZtoT(.BFH.HiBndZ(z), .df(z)) Then
                                     If _looks(z).Z > ConvertZtoT(.BE.HiBndZ(z), .df(z)) Then
-                                        t = StringTable.GetString(1119819)
+                                        t = StringTable.ReadString(1119819)
                                     ElseIf _looks(z).Z < ConvertZtoT(.BFE.LoBndZ(z), .df(z)) Then
-                                        t = StringTable.GetString(1119866)
+                                        t = StringTable.ReadString(1119866)
                                     Else
                                         ' Past BFH but neither beyond BE nor below BFE.
-                                        t = StringTable.GetString(1119913)
+                                        t = StringTable.ReadString(1119913)
                                     End If
                                 ElseIf _looks(z).Z < ConvertZtoT(.BFE.LoBndZ(z), .df(z)) Then
                                     If _looks(z).Z < ConvertZtoT(.BH.LoBndZ(z), .df(z)) Then
-                                        t = StringTable.GetString(1119950)
+                                        t = StringTable.ReadString(1119950)
                                     Else
-                                        t = StringTable.GetString(1119997)
+                                        t = StringTable.ReadString(1119997)
                                     End If
                                 ElseIf _looks(z).Z < ConvertZtoT(.BH.LoBndZ(z), .df(z)) Then
-                                    t = StringTable.GetString(1119716)
+                                    t = StringTable.ReadString(1119716)
                                 ElseIf _looks(z).Z > ConvertZtoT(.BE.HiBndZ(z), .df(z)) Then
-                                    t = StringTable.GetString(1119679)
+                                    t = StringTable.ReadString(1119679)
                                 End If
                             Else
                                 ' This mirrors the upper-side branch with every comparison
                                 ' reversed: BFH.LoBndZ, BE.LoBndZ, BFE.HiBndZ and BH.HiBndZ.
                                 If _looks(z).Z < ConvertZtoT(.BFH.LoBndZ(z), .df(z)) Then
                                     If _looks(z).Z < ConvertZtoT(.BE.LoBndZ(z), .df(z)) Then
-                                        t = StringTable.GetString(1119819)
+                                        t = StringTable.ReadString(1119819)
                                     ElseIf _looks(z).Z > ConvertZtoT(.BFE.HiBndZ(z), .df(z)) Then
-                                        t = StringTable.GetString(1119866)
+                                        t = StringTable.ReadString(1119866)
                                     Else
-                                        t = StringTable.GetString(1119913)
+                                        t = StringTable.ReadString(1119913)
                                     End If
                                 ElseIf _looks(z).Z > ConvertZtoT(.BFE.HiBndZ(z), .df(z)) Then
                                     If _looks(z).Z > ConvertZtoT(.BH.HiBndZ(z), .df(z)) Then
-                                        t = StringTable.GetString(1119950)
+                                        t = StringTable.ReadString(1119950)
                                     Else
-                                        t = StringTable.GetString(1119997)
+                                        t = StringTable.ReadString(1119997)
                                     End If
                                 ElseIf _looks(z).Z > ConvertZtoT(.BH.HiBndZ(z), .df(z)) Then
-                                    t = StringTable.GetString(1119716)
+                                    t = StringTable.ReadString(1119716)
                                 ElseIf _looks(z).Z < ConvertZtoT(.BE.LoBndZ(z), .df(z)) Then
-                                    t = StringTable.GetString(1119679)
+                                    t = StringTable.ReadString(1119679)
                                 End If
                             End If
                         Else
@@ -355,19 +355,19 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                             _rowValues(3) = ListSamples.FormatNumberValue(ConvertZtoT(TenToMissing(.BFE.HiBndZ(z)), .df(z)), _colorName)
                         End If
                         _rowValues(4) = q & ListSamples.FormatNumberValue(.InfoPropsAct(z), _infoValueFormat)
-                        f = StringTable.GetString(1119611)
+                        f = StringTable.ReadString(1119611)
                         If _looks(z).Z <> -1.7E+308 Then
                             If _looks(0).AlternativeHypo = 2 Then
                                 If _looks(z).Z > ConvertZtoT(.BE.HiBndZ(z), .df(z)) Then
-                                    f = StringTable.GetString(1119753)
+                                    f = StringTable.ReadString(1119753)
                                 ElseIf _looks(z).Z < ConvertZtoT(.BFE.LoBndZ(z), .df(z)) Then
-                                    f = StringTable.GetString(1119786)
+                                    f = StringTable.ReadString(1119786)
                                 End If
                             Else
                                 If _looks(z).Z < ConvertZtoT(.BE.LoBndZ(z), .df(z)) Then
-                                    f = StringTable.GetString(1119753)
+                                    f = StringTable.ReadString(1119753)
                                 ElseIf _looks(z).Z > ConvertZtoT(.BFE.HiBndZ(z), .df(z)) Then
-                                    f = StringTable.GetString(1119786)
+                                    f = StringTable.ReadString(1119786)
                                 End If
                             End If
                         Else
@@ -401,47 +401,47 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                             _rowValues(5) = ListSamples.FormatNumberValue(ConvertZtoT(TenToMissing(.BFH.LoBndZ(z)), .df(z)), _colorName)
                         End If
                         _rowValues(6) = q & ListSamples.FormatNumberValue(.InfoPropsAct(z), _infoValueFormat)
-                        fk = StringTable.GetString(1119611)
+                        fk = StringTable.ReadString(1119611)
                         If _looks(z).Z <> -1.7E+308 Then
                             If _looks(0).AlternativeHypo = 2 Then
                                 If _looks(z).Z > ConvertZtoT(.BFH.HiBndZ(z), .df(z)) Then
                                     If _looks(z).Z > ConvertZtoT(.BE.HiBndZ(z), .df(z)) Then
-                                        fk = StringTable.GetString(1119819)
+                                        fk = StringTable.ReadString(1119819)
                                     ElseIf _looks(z).Z < ConvertZtoT(.BFE.LoBndZ(z), .df(z)) Then
-                                        fk = StringTable.GetString(1119866)
+                                        fk = StringTable.ReadString(1119866)
                                     Else
-                                        fk = StringTable.GetString(1119913)
+                                        fk = StringTable.ReadString(1119913)
                                     End If
                                 ElseIf _looks(z).Z < ConvertZtoT(.BFE.LoBndZ(z), .df(z)) Then
                                     If _looks(z).Z < ConvertZtoT(.BH.LoBndZ(z), .df(z)) Then
-                                        fk = StringTable.GetString(1119950)
+                                        fk = StringTable.ReadString(1119950)
                                     Else
-                                        fk = StringTable.GetString(1119997)
+                                        fk = StringTable.ReadString(1119997)
                                     End If
                                 ElseIf _looks(z).Z < ConvertZtoT(.BH.LoBndZ(z), .df(z)) Then
-                                    fk = StringTable.GetString(1119716)
+                                    fk = StringTable.ReadString(1119716)
                                 ElseIf _looks(z).Z > ConvertZtoT(.BE.HiBndZ(z), .df(z)) Then
-                                    fk = StringTable.GetString(1119679)
+                                    fk = StringTable.ReadString(1119679)
                                 End If
                             Else
                                 If _looks(z).Z < ConvertZtoT(.BFH.LoBndZ(z), .df(z)) Then
                                     If _looks(z).Z < ConvertZtoT(.BE.LoBndZ(z), .df(z)) Then
-                                        fk = StringTable.GetString(1119819)
+                                        fk = StringTable.ReadString(1119819)
                                     ElseIf _looks(z).Z > ConvertZtoT(.BFE.HiBndZ(z), .df(z)) Then
-                                        fk = StringTable.GetString(1119866)
+                                        fk = StringTable.ReadString(1119866)
                                     Else
-                                        fk = StringTable.GetString(1119913)
+                                        fk = StringTable.ReadString(1119913)
                                     End If
                                 ElseIf _looks(z).Z > ConvertZtoT(.BFE.HiBndZ(z), .df(z)) Then
                                     If _looks(z).Z > ConvertZtoT(.BH.HiBndZ(z), .df(z)) Then
-                                        fk = StringTable.GetString(1119950)
+                                        fk = StringTable.ReadString(1119950)
                                     Else
-                                        fk = StringTable.GetString(1119997)
+                                        fk = StringTable.ReadString(1119997)
                                     End If
                                 ElseIf _looks(z).Z > ConvertZtoT(.BH.HiBndZ(z), .df(z)) Then
-                                    fk = StringTable.GetString(1119716)
+                                    fk = StringTable.ReadString(1119716)
                                 ElseIf _looks(z).Z < ConvertZtoT(.BE.LoBndZ(z), .df(z)) Then
-                                    fk = StringTable.GetString(1119679)
+                                    fk = StringTable.ReadString(1119679)
                                 End If
                             End If
                         Else
@@ -460,11 +460,11 @@ Partial Public NotInheritable Class GSTwoMeansTSM
         ' The footer is written only on the final look's report, once all looks are complete. This
         ' is the same condition that puts the marker on the last row.
         If p1 = _groupCount And _groupCount = _completedLooks Then
-            Dim cum As String = StringTable.GetString(1120034)
+            Dim cum As String = StringTable.ReadString(1120034)
             ' The ratio divides the final-look information held in _looks(_groupCount) by the
             ' value held in _looks(0) for the same look. For example, 95 / 100 prints as 0.95 in
             ' _infoValueFormat.
-            AutoReportModule.AddFooterText(cum & ListSamples.FormatNumberValue(_looks(_groupCount).InfoVal(_groupCount) / _looks(0).InfoVal(_groupCount), _infoValueFormat) & StringTable.GetString(201514), 0, _sheet, 0)
+            AutoReportModule.AddFooterText(cum & ListSamples.FormatNumberValue(_looks(_groupCount).InfoVal(_groupCount) / _looks(0).InfoVal(_groupCount), _infoValueFormat) & StringTable.ReadString(201514), 0, _sheet, 0)
         End If
         ' This runs after the footer is added, whether or not a footer was written, so it always
         ' covers the whole table.

@@ -9,7 +9,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
         ' The left edges are aligned before the panel is hidden, so it reappears over the chart
         ' panel.
         GetLegendPanel2().Left = GetChartPanel().Left
-        GetTitleUnderline().LabelText = StringTable.GetString(246263)
+        GetTitleUnderline().LabelText = StringTable.ReadString(246263)
 
         GetLegendPanel2().Visible = False
         GetChartPanel().Visible = True
@@ -81,24 +81,24 @@ Partial Public NotInheritable Class MosaicPlotFrm
         ' already hold when building Text below.
         Select Case MosaicPlot.PlotType
             Case BarChartRenderer.PlotKind.First
-                _axisTitleTop = StringTable.GetString(247434)
+                _axisTitleTop = StringTable.ReadString(247434)
                 _axisTitleBottom = _axisTitleTop
-                _axisTitleLeft = StringTable.GetString(247457)
-                _axisTitleRight = StringTable.GetString(247470)
+                _axisTitleLeft = StringTable.ReadString(247457)
+                _axisTitleRight = StringTable.ReadString(247470)
 
                 If MosaicPlot.NumFactors = 1 Then
-                    _legendTitleText = StringTable.GetString(247483)
-                    _commentText = StringTable.GetString(81333)
+                    _legendTitleText = StringTable.ReadString(247483)
+                    _commentText = StringTable.ReadString(81333)
                 Else
-                    _legendTitleText = StringTable.GetString(247554)
-                    _commentText = StringTable.GetString(81576)
+                    _legendTitleText = StringTable.ReadString(247554)
+                    _commentText = StringTable.ReadString(81576)
                 End If
-                _errorBarText = StringTable.GetString(89683)
-                _symbolLabel = StringTable.GetString(81754)
+                _errorBarText = StringTable.ReadString(89683)
+                _symbolLabel = StringTable.ReadString(81754)
         End Select
 
-        Text = _axisTitleTop & StringTable.GetString(247700)
-        GetResetMenuItem().Text = _axisTitleTop & StringTable.GetString(83085)
+        Text = _axisTitleTop & StringTable.ReadString(247700)
+        GetResetMenuItem().Text = _axisTitleTop & StringTable.ReadString(83085)
 
     End Sub
 
@@ -185,7 +185,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 LineChecked = True
             End If
 
-            GetCheckedListBox3().Items.Add(StringTable.GetString(62018) & I.ToString(), LineChecked)
+            GetCheckedListBox3().Items.Add(StringTable.ReadString(62018) & I.ToString(), LineChecked)
 
         Next I
         ' _isRedrawing is True only while SelectedIndex is assigned, and that assignment raises
@@ -214,7 +214,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                     Checked = True
                 End If
 
-                GetCheckedListBox1().Items.Add(StringTable.GetString(62018) & I.ToString(), Checked)
+                GetCheckedListBox1().Items.Add(StringTable.ReadString(62018) & I.ToString(), Checked)
             End If
         Next I
         ' Labels numbered above NumLines are always listed, whether or not a line is active, and
@@ -261,7 +261,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
     Private Sub LoadGroupItems(ByVal Num As Integer)
 
         GetCheckedListBox2().Items.Clear()
-        Dim Txt As String = StringTable.GetString(247717)
+        Dim Txt As String = StringTable.ReadString(247717)
         Dim I As Integer
         For I = 1 To MosaicPlot.Legend.NumGLab
             Dim GLab As String = Txt & MosaicPlot.Legend.GroupOrder(I).ToString
@@ -290,7 +290,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 SRefChecked = True
             End If
 
-            GetCheckedListBox4().Items.Add(StringTable.GetString(62054) & I.ToString, SRefChecked)
+            GetCheckedListBox4().Items.Add(StringTable.ReadString(62054) & I.ToString, SRefChecked)
 
         Next I
         Dim X As Integer
@@ -319,7 +319,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 Else
                     Checked = True
                 End If
-                GetCheckedListBox28().Items.Add(StringTable.GetString(62054) & I.ToString, Checked)
+                GetCheckedListBox28().Items.Add(StringTable.ReadString(62054) & I.ToString, Checked)
 
             End If
         Next I

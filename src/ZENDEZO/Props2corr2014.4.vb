@@ -21,14 +21,14 @@ Partial Public NotInheritable Class Props2corr2014
         _detailItem.Coefficients.Cell21 = _options.Inputs.P21
         _detailItem.Coefficients.Cell22 = _options.Inputs.P22
         If _detailItem.Coefficients.Cell11 < 0 Or _detailItem.Coefficients.Cell12 < 0 Or _detailItem.Coefficients.Cell21 < 0 Or _detailItem.Coefficients.Cell22 < 0 Then
-            _crossTab.FormError = StringTable.GetString(1036429)
+            _crossTab.FormError = StringTable.ReadString(1036429)
             _crossTab.ErrorFlag = 1
             Exit Sub
         End If
         ' The four cells must total at least 1. For example, 0.3 + 0.2 + 0.1 + 0.39 = 0.99 is
         ' rejected.
         If _detailItem.Coefficients.Cell11 + _detailItem.Coefficients.Cell21 + _detailItem.Coefficients.Cell12 + _detailItem.Coefficients.Cell22 < 1 Then
-            _crossTab.FormError = StringTable.GetString(1036482)
+            _crossTab.FormError = StringTable.ReadString(1036482)
             _crossTab.ErrorFlag = 1
             Exit Sub
         End If
@@ -155,7 +155,7 @@ Partial Public NotInheritable Class Props2corr2014
                 _detailItem.Phase = CInt(_panelObjects(511).V(0))
                 _detailItem.Profile.Name2 = SpecialFunctions.ToDouble2(_panelObjects(473).V(0))
                 If _detailItem.Profile.Name2 <= 0 Then
-                    _crossTab.FormError = StringTable.GetString(1301124)
+                    _crossTab.FormError = StringTable.ReadString(1301124)
                     _crossTab.ErrorFlag = 1
                     Exit Sub
                 End If
@@ -169,7 +169,7 @@ Partial Public NotInheritable Class Props2corr2014
                         _detailItem.Profile.Name2 = SpecialFunctions.ToDouble2(_panelObjects(474).V(0))
                 End Select
                 If _detailItem.Profile.Name2 <= 0 Then
-                    _crossTab.FormError = StringTable.GetString(1301124)
+                    _crossTab.FormError = StringTable.ReadString(1301124)
                     _crossTab.ErrorFlag = 1
                     Exit Sub
                 End If
@@ -183,7 +183,7 @@ Partial Public NotInheritable Class Props2corr2014
                         _detailItem.Profile.Name2 = SpecialFunctions.ToDouble2(_panelObjects(474).V(0))
                 End Select
                 If _detailItem.Profile.Name2 <= 0 Then
-                    _crossTab.FormError = StringTable.GetString(1301124)
+                    _crossTab.FormError = StringTable.ReadString(1301124)
                     _crossTab.ErrorFlag = 1
                     Exit Sub
                 End If
@@ -254,16 +254,16 @@ Partial Public NotInheritable Class Props2corr2014
         _detailItem.ZValue = Math.Abs(DistributionFunctions.InverseNormal(_detailItem.OneMinusConfidence / 2))
         ' ZValue and both labels are set before the range checks below, so they already hold
         ' values when those checks reject the input.
-        _detailItem.ConfidenceLabel = StringTable.GetString(50523) & ListSamples.FormatValue(100 * (1 - _detailItem.OneMinusConfidence), _detailItem.PercentFormat) & StringTable.GetString(29421)
-        _detailItem.AlphaLabel = StringTable.GetString(917929) & ListSamples.FormatValue(_detailItem.AlphaValue, _detailItem.AlphaFormat)
+        _detailItem.ConfidenceLabel = StringTable.ReadString(50523) & ListSamples.FormatValue(100 * (1 - _detailItem.OneMinusConfidence), _detailItem.PercentFormat) & StringTable.ReadString(29421)
+        _detailItem.AlphaLabel = StringTable.ReadString(917929) & ListSamples.FormatValue(_detailItem.AlphaValue, _detailItem.AlphaFormat)
 
         If _detailItem.OneMinusConfidence <= 0 Or _detailItem.OneMinusConfidence >= 1 Then
-            _crossTab.FormError = StringTable.GetString(1301389)
+            _crossTab.FormError = StringTable.ReadString(1301389)
             _crossTab.ErrorFlag = 1
             Exit Sub
         End If
         If _detailItem.AlphaValue <= 0 Or _detailItem.AlphaValue >= 1 Then
-            _crossTab.FormError = StringTable.GetString(1301527)
+            _crossTab.FormError = StringTable.ReadString(1301527)
             _crossTab.ErrorFlag = 1
             Exit Sub
         End If
@@ -275,7 +275,7 @@ Partial Public NotInheritable Class Props2corr2014
         If _detailItem.DoubleAlpha > 0.5 Then
             _detailItem.DoubleAlpha = 0.45
         End If
-        _detailItem.DoubleAlphaLabel = StringTable.GetString(50523) & ListSamples.FormatValue(100 * (1 - _detailItem.DoubleAlpha), _detailItem.PercentFormat) & StringTable.GetString(29421)
+        _detailItem.DoubleAlphaLabel = StringTable.ReadString(50523) & ListSamples.FormatValue(100 * (1 - _detailItem.DoubleAlpha), _detailItem.PercentFormat) & StringTable.ReadString(29421)
         ' This is a one-sided critical value taken at alpha itself, not at twice alpha.
         _detailItem.ZAlpha = Math.Abs(DistributionFunctions.InverseNormal(_detailItem.AlphaValue))
         _detailItem.BoundedRange.Alpha = _detailItem.AlphaValue

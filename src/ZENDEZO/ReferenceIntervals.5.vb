@@ -10,7 +10,7 @@ Partial Public NotInheritable Class ReferenceIntervals
         ' The footnote line is set only when VarNo is positive. Otherwise Line2a and Line2b are
         ' left unchanged.
         If CurrentVar.VarNo > 0 Then
-            Document.Ptt.Line2a = StringTable.GetString(568275)
+            Document.Ptt.Line2a = StringTable.ReadString(568275)
             Document.Ptt.Line2b = Grid(1, 1).Footnote
         End If
 
@@ -24,40 +24,40 @@ Partial Public NotInheritable Class ReferenceIntervals
         ' With one variable the label cell uses a fixed string. Otherwise it uses the display name
         ' of the first factor.
         If VariableCount < 2 Then
-            label = StringTable.GetString(145225)
+            label = StringTable.ReadString(145225)
         Else
             If GroupRowCount > 1 Then
-                header = StringTable.GetString(1324718)
+                header = StringTable.ReadString(1324718)
             End If
             label = Trim(ProcDataHelpers.GetVarDisplayName(Factors(1), CaptionIndex, 0))
         End If
 
-        OutputText = StringTable.GetString(708479)
+        OutputText = StringTable.ReadString(708479)
         ' With only one group row, that row's first label goes into the title. With several rows,
         ' text is appended only when the data are grouped.
         Select Case GroupRowCount
             Case 1
-                OutputText = OutputText & StringTable.GetString(278327) & Grid(1, 1).FirstLabel
+                OutputText = OutputText & StringTable.ReadString(278327) & Grid(1, 1).FirstLabel
             Case Else
                 If IsGrouped <> 0 Then
-                    OutputText = OutputText & StringTable.GetString(1324737)
+                    OutputText = OutputText & StringTable.ReadString(1324737)
                 End If
         End Select
 
         AutoReportModule.SetReportTitleOnly(OutputText, 0, Document)
         If IsGrouped = 1 Then
-            AutoReportModule.AppendFormattedNumber(StringTable.GetString(1325040), 0, SubtitleText, 0, Document, 3)
-            AutoReportModule.AppendFormattedNumber(StringTable.GetString(1325081), 0, SubtitleText, 0, Document, 3)
+            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1325040), 0, SubtitleText, 0, Document, 3)
+            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1325081), 0, SubtitleText, 0, Document, 3)
         End If
 
         AutoReportModule.WriteSectionList(111, 91, Orientation, SectionLists)
 
         ' This header row and the spacing row below each give eight cells, matching the eight
         ' values passed to AppendValues per data row, so all three must change together.
-        AutoReportModule.Invoke(header, 0, StringTable.GetString(1325112), 0, StringTable.GetString(1325121), 0, StringTable.GetString(1214432), 0, StringTable.GetString(1214441), 0, StringTable.GetString(1214450), 0, StringTable.GetString(1325130), 0, StringTable.GetString(1325139), 0, Document)
+        AutoReportModule.Invoke(header, 0, StringTable.ReadString(1325112), 0, StringTable.ReadString(1325121), 0, StringTable.ReadString(1214432), 0, StringTable.ReadString(1214441), 0, StringTable.ReadString(1214450), 0, StringTable.ReadString(1325130), 0, StringTable.ReadString(1325139), 0, Document)
 
         'Put in short values spanning multiple columns to get the correct relative column spacing
-        AutoReportModule.Invoke(label, 0, StringTable.GetString(1325148), 0, StringTable.GetString(1325148), 0, StringTable.GetString(1325148), 0, StringTable.GetString(1325148), 0, StringTable.GetString(1325148), 0, StringTable.GetString(1325148), 0, StringTable.GetString(1325148), 0, Document)
+        AutoReportModule.Invoke(label, 0, StringTable.ReadString(1325148), 0, StringTable.ReadString(1325148), 0, StringTable.ReadString(1325148), 0, StringTable.ReadString(1325148), 0, StringTable.ReadString(1325148), 0, StringTable.ReadString(1325148), 0, StringTable.ReadString(1325148), 0, Document)
 
         ' Loop over factor levels
         For CurrentRow = 1 To GroupRowCount
@@ -65,7 +65,7 @@ Partial Public NotInheritable Class ReferenceIntervals
             ' The group label row spans VariableCount + 2 cells and takes its text from column 1
             ' of the current row.
             If GroupRowCount > 1 And VariableCount > 1 Then
-                AutoReportModule.WriteCell(Grid(CurrentRow, 1).FirstLabel, 0, Document, VariableCount + 2, True, True, "", StringTable.GetString(50523), 0)
+                AutoReportModule.WriteCell(Grid(CurrentRow, 1).FirstLabel, 0, Document, VariableCount + 2, True, True, "", StringTable.ReadString(50523), 0)
             End If
 
             ' Loop over multicode structure
@@ -136,7 +136,7 @@ Partial Public NotInheritable Class ReferenceIntervals
         For CurrentRow = 1 To GroupRowCount
 
             If GroupRowCount > 1 And VariableCount > 1 Then
-                AutoReportModule.WriteCell(Grid(CurrentRow, 1).FirstLabel, 0, Document, VariableCount + 2, True, True, "", StringTable.GetString(50523), 0)
+                AutoReportModule.WriteCell(Grid(CurrentRow, 1).FirstLabel, 0, Document, VariableCount + 2, True, True, "", StringTable.ReadString(50523), 0)
             End If
 
             ' Loop over multicode structure

@@ -167,7 +167,7 @@ Partial Public NotInheritable Class Symbol3DFrm
       Me.GetCheckBox7().Checked = _changeAllSettings.BorderTransparencyActive
       Me.GetPanel6().Top = Me.GetLabel8().Top - 2
       If _isFillEnabled Then
-        Me.GetRadioButton1().Text = StringTable.GetString(171866) & _presetName
+        Me.GetRadioButton1().Text = StringTable.ReadString(171866) & _presetName
         Me.GetSplitButton2().Location = New System.Drawing.Point(Me.GetPanel6().Left + Me.GetRadioButton3().Right + ImageFactory.ScaleWidth(5), Me.GetPanel6().Top + Me.GetRadioButton3().Top - ImageFactory.Get(6))
       Else
         Me.GetRadioButton1().Visible = False
@@ -189,7 +189,7 @@ Partial Public NotInheritable Class Symbol3DFrm
       ' its place, 3 scaled pixels further left.
       If _presetIndex = GlobalSettings.DefaultEndIndex Then
         Me.GetSplitButton2().Visible = False
-        Me.GetLabel12().Text = StringTable.GetString(171901) & _presetName & StringTable.GetString(37224)
+        Me.GetLabel12().Text = StringTable.ReadString(171901) & _presetName & StringTable.ReadString(37224)
         Me.GetLabel12().Left = Me.GetSplitButton2().Left - ImageFactory.ScaleWidth(3)
       Else
         Me.GetLabel12().Visible = False

@@ -10,9 +10,9 @@ Partial Public NotInheritable Class ViolinPlotFrm
         With sfd1
             ' The factor count picks the two-factor or other wording and also goes into the filter
             ' pattern.
-            .Filter = _violinPlot.PlotTitle + If(_violinPlot.NumFactors = 2, StringTable.GetString(78260), StringTable.GetString(50523)) + StringTable.GetString(78285) + _captionOne + CStr(_violinPlot.NumFactors) + StringTable.GetString(78322) + _captionOne + CStr(_violinPlot.NumFactors)
-            .Title = StringTable.GetString(78459) + _violinPlot.PlotTitle + If(_violinPlot.NumFactors = 2, StringTable.GetString(78260), StringTable.GetString(50523)) + StringTable.GetString(78376)
-            .FileName = _captionTwo + CStr(_violinPlot.NumFactors) + StringTable.GetString(78470) + CStr(GlobalSettings.SaveCount)
+            .Filter = _violinPlot.PlotTitle + If(_violinPlot.NumFactors = 2, StringTable.ReadString(78260), StringTable.ReadString(50523)) + StringTable.ReadString(78285) + _captionOne + CStr(_violinPlot.NumFactors) + StringTable.ReadString(78322) + _captionOne + CStr(_violinPlot.NumFactors)
+            .Title = StringTable.ReadString(78459) + _violinPlot.PlotTitle + If(_violinPlot.NumFactors = 2, StringTable.ReadString(78260), StringTable.ReadString(50523)) + StringTable.ReadString(78376)
+            .FileName = _captionTwo + CStr(_violinPlot.NumFactors) + StringTable.ReadString(78470) + CStr(GlobalSettings.SaveCount)
             .InitialDirectory = GlobalSettings.LastDirectory2
             If .ShowDialog() = DialogResult.OK Then
                 ' The chosen folder is remembered as the default for the next save.
@@ -46,22 +46,22 @@ Partial Public NotInheritable Class ViolinPlotFrm
         ' Only the listed plot types open a help topic; any other type does nothing.
         Select Case _violinPlot.PlotType
             Case Enums.PlotKind.BoxPlot2
-                HelpLauncher.OpenHelpTopic(StringTable.GetString(114473), 0)
+                HelpLauncher.OpenHelpTopic(StringTable.ReadString(114473), 0)
             Case Enums.PlotKind.Density2
-                HelpLauncher.OpenHelpTopic(StringTable.GetString(114490), 0)
+                HelpLauncher.OpenHelpTopic(StringTable.ReadString(114490), 0)
             Case Enums.PlotKind.Dot2
-                HelpLauncher.OpenHelpTopic(StringTable.GetString(114507), 0)
+                HelpLauncher.OpenHelpTopic(StringTable.ReadString(114507), 0)
             Case Enums.PlotKind.ViolinPlot
-                HelpLauncher.OpenHelpTopic(StringTable.GetString(114524), 0)
+                HelpLauncher.OpenHelpTopic(StringTable.ReadString(114524), 0)
             Case Enums.PlotKind.Histogram2
-                HelpLauncher.OpenHelpTopic(StringTable.GetString(114541), 0)
+                HelpLauncher.OpenHelpTopic(StringTable.ReadString(114541), 0)
             Case Enums.PlotKind.Percentile2
-                HelpLauncher.OpenHelpTopic(StringTable.GetString(114558), 0)
+                HelpLauncher.OpenHelpTopic(StringTable.ReadString(114558), 0)
         End Select
     End Sub
 
     Private Sub OnHelpClick(sender As Object, e As EventArgs)
-        HelpLauncher.OpenHelpTopic(StringTable.GetString(55222), 0)
+        HelpLauncher.OpenHelpTopic(StringTable.ReadString(55222), 0)
     End Sub
 #Region " These Subs/Functions store a task-pane's attributes. "
     Private Sub OnSplitButtonNamed(ByVal sender As Object, ByVal e As EventArgs)

@@ -232,13 +232,13 @@ Partial Public NotInheritable Class ViolinPlotFrm
         ' Single-factor and multi-factor plots start from different default texts for the first
         ' two title lines. The third line does not depend on the factor count.
         If _violinPlot.NumFactors = 1 Then
-            FirstLine = StringTable.GetString(116187)
-            SecondLine = StringTable.GetString(116254)
+            FirstLine = StringTable.ReadString(116187)
+            SecondLine = StringTable.ReadString(116254)
         Else
-            FirstLine = StringTable.GetString(116309)
-            SecondLine = StringTable.GetString(116412)
+            FirstLine = StringTable.ReadString(116309)
+            SecondLine = StringTable.ReadString(116412)
         End If
-        ThirdLine = StringTable.GetString(116481)
+        ThirdLine = StringTable.ReadString(116481)
 
         ' Only violin plots with means or differences input get the extra suffix and prefix. This
         ' branch also retags all eight title combos. For every other case the tags keep whatever
@@ -246,9 +246,9 @@ Partial Public NotInheritable Class ViolinPlotFrm
         If _violinPlot.PlotType = Enums.PlotKind.ViolinPlot Then
             Select Case DataInputType
                 Case Enums._ProcDataInputType.MeansPlot, Enums._ProcDataInputType.DiffsPlot, Enums._ProcDataInputType.DiffsPlot1
-                    FirstLine &= StringTable.GetString(116572)
-                    SecondLine &= StringTable.GetString(116572)
-                    ThirdLine = StringTable.GetString(116581) & ThirdLine
+                    FirstLine &= StringTable.ReadString(116572)
+                    SecondLine &= StringTable.ReadString(116572)
+                    ThirdLine = StringTable.ReadString(116581) & ThirdLine
 
                     ComboBoxNc7.Tag = 494
                     ComboBoxNc6.Tag = 494
@@ -327,7 +327,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
         WireButtonClick(Button26)
         WireButtonClick(Button111)
 
-        SetComboIndexOnly(ComboBox1, StringTable.GetString(59413), _violinPlot.DataLabelPosition)
+        SetComboIndexOnly(ComboBox1, StringTable.ReadString(59413), _violinPlot.DataLabelPosition)
 
         SetCheckEnabled(CheckDensityFill, BtnDensityFill, _violinPlot.Density.ShowFill)
         SetCheckEnabled(CheckDensityBorder, BtnDensityBorder, _violinPlot.Density.ShowBorder)
@@ -364,8 +364,8 @@ Partial Public NotInheritable Class ViolinPlotFrm
         SetCheckEnabled(CheckBoxNc24, PanelNCSlot9, _violinPlot.Axis(2).Label.Active)
         SetCheckEnabled(CheckBoxNc17, PanelNCSlot19, _violinPlot.Axis(3).Label.Active)
 
-        Dim LeftLine As String = StringTable.GetString(116590)
-        Dim RightLine As String = StringTable.GetString(116651)
+        Dim LeftLine As String = StringTable.ReadString(116590)
+        Dim RightLine As String = StringTable.ReadString(116651)
 
         ' For violin plots the right-hand axis text and tags depend on the input type: summary,
         ' means or differences, or anything else. Other plot kinds keep the default RightLine and
@@ -373,16 +373,16 @@ Partial Public NotInheritable Class ViolinPlotFrm
         If _violinPlot.PlotType = Enums.PlotKind.ViolinPlot Then
             Select Case DataInputType
                 Case Enums._ProcDataInputType.Summary
-                    RightLine = StringTable.GetString(116738)
+                    RightLine = StringTable.ReadString(116738)
                     ComboBoxNc8.Tag = 446
                     ComboBoxNCSlot25.Tag = 446
 
                 Case Enums._ProcDataInputType.MeansPlot, Enums._ProcDataInputType.DiffsPlot, Enums._ProcDataInputType.DiffsPlot1
-                    RightLine = StringTable.GetString(116851)
+                    RightLine = StringTable.ReadString(116851)
                     ComboBoxNc8.Tag = 504
                     ComboBoxNCSlot25.Tag = 504
                 Case Else
-                    RightLine = StringTable.GetString(116985)
+                    RightLine = StringTable.ReadString(116985)
                     ComboBoxNc8.Tag = 430
                     ComboBoxNCSlot25.Tag = 430
             End Select
@@ -420,9 +420,9 @@ Partial Public NotInheritable Class ViolinPlotFrm
             SetSpinBoxValue(SpinBox34, .ShiftH(.LayType))
         End With
 
-        Dim ScaleTypeText As String = StringTable.GetString(59565)
-        Dim LogBaseText As String = StringTable.GetString(59586)
-        Dim LogFormatText As String = StringTable.GetString(59659)
+        Dim ScaleTypeText As String = StringTable.ReadString(59565)
+        Dim LogBaseText As String = StringTable.ReadString(59586)
+        Dim LogFormatText As String = StringTable.ReadString(59659)
 
         ' Axis Scale is stored counting from 1, while the combo index counts from 0. For example,
         ' Scale 1 selects item 0 and Scale 3 selects item 2.
@@ -430,35 +430,35 @@ Partial Public NotInheritable Class ViolinPlotFrm
         SetComboIndexOnly(ComboBoxControl3, LogFormatText, _violinPlot.Axis(0).LogFormat)
         SetComboIndexOnly(ComboBoxControl2, LogBaseText, _violinPlot.Axis(0).LogBaseId)
 
-        Dim MagnitudeText As String = StringTable.GetString(117157)
+        Dim MagnitudeText As String = StringTable.ReadString(117157)
         SetComboText(ComboBox40, MagnitudeText, _violinPlot.HP.BinUnitIn)
 
-        Dim BinUnitTypeText As String = StringTable.GetString(117289)
+        Dim BinUnitTypeText As String = StringTable.ReadString(117289)
         SetComboIndexOnly(ComboBox36, BinUnitTypeText, _violinPlot.HP.BinUnitType)
 
-        Dim MinText As String = StringTable.GetString(59688)
+        Dim MinText As String = StringTable.ReadString(59688)
         SetComboValueText(ComboBoxControl5, MinText, _violinPlot.Axis(0).Ref.MinHold)
 
-        Dim MaxText As String = StringTable.GetString(59763)
+        Dim MaxText As String = StringTable.ReadString(59763)
         SetComboValueText(ComboBoxControl4, MaxText, _violinPlot.Axis(0).Ref.MaxHold)
 
         ' MinText and MaxText are reused here with new strings for the reference line texts of
         ' axes 3 and 0.
-        MinText = StringTable.GetString(59840)
+        MinText = StringTable.ReadString(59840)
         SetComboValueText(ComboBoxControl7, MinText, _violinPlot.Axis(3).Ref.MinLineStr)
         SetComboValueText(ComboBoxControl9, MinText, _violinPlot.Axis(0).Ref.MinLineStr)
 
-        MaxText = StringTable.GetString(59925)
+        MaxText = StringTable.ReadString(59925)
         SetComboValueText(ComboBoxControl6, MaxText, _violinPlot.Axis(3).Ref.MaxLineStr)
         SetComboValueText(ComboBoxControl8, MaxText, _violinPlot.Axis(0).Ref.MaxLineStr)
 
-        Dim CrossesAxisText As String = StringTable.GetString(60012)
+        Dim CrossesAxisText As String = StringTable.ReadString(60012)
         SetComboValueText(ComboBoxControl10, CrossesAxisText, _violinPlot.Axis(0).CrossesAxis)
         SetComboValueText(ComboBoxControl11, CrossesAxisText, _violinPlot.Axis(1).CrossesAxis)
         SetComboValueText(ComboBoxControl13, CrossesAxisText, _violinPlot.Axis(3).CrossesAxis)
         SetComboValueText(ComboBoxControl12, CrossesAxisText, _violinPlot.Axis(2).CrossesAxis)
 
-        Dim GridLineText As String = StringTable.GetString(60067)
+        Dim GridLineText As String = StringTable.ReadString(60067)
         SetComboValueText(ComboBoxControl17, GridLineText, _violinPlot.GridLine1(0).Txt)
         SetComboValueText(ComboBoxControl14, GridLineText, _violinPlot.GridLine2(0).Txt)
         SetComboValueText(ComboBoxControl16, GridLineText, _violinPlot.GridLine1(1).Txt)
@@ -646,7 +646,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End With
 
             Case Else
-                SetComboIndexOnly(ComboBox32, StringTable.GetString(117410), _violinPlot.ErrBar.CenterType)
+                SetComboIndexOnly(ComboBox32, StringTable.ReadString(117410), _violinPlot.ErrBar.CenterType)
 
                 SetCheckEnabled(CheckBox35, Panel23, _violinPlot.ErrBar.ShowRawSymbol)
 
@@ -656,13 +656,13 @@ Partial Public NotInheritable Class ViolinPlotFrm
 
                 SetSpinBoxValue(SpinBox15, _violinPlot.ErrBar.RawDataPercentJitter)
 
-                SetComboIndexOnly(ComboBoxControl28, StringTable.GetString(117433), _violinPlot.ErrBar.ErrorBarType)
-                SetComboIndexOnly(ComboBox62, StringTable.GetString(117653), _violinPlot.ErrBar.ErrorBarTypeMedian)
+                SetComboIndexOnly(ComboBoxControl28, StringTable.ReadString(117433), _violinPlot.ErrBar.ErrorBarType)
+                SetComboIndexOnly(ComboBox62, StringTable.ReadString(117653), _violinPlot.ErrBar.ErrorBarTypeMedian)
 
-                SetComboValueText(ComboBoxControl30, StringTable.GetString(117720), _violinPlot.ErrBar.Multiplier)
-                SetComboValueText(ComboBox22, StringTable.GetString(117767), _violinPlot.ErrBar.CILevel)
-                SetComboValueText(ComboBox53, StringTable.GetString(117796), _violinPlot.ErrBar.PercentileLow)
-                SetComboValueText(ComboBox4, StringTable.GetString(117861), _violinPlot.ErrBar.PercentileHigh)
+                SetComboValueText(ComboBoxControl30, StringTable.ReadString(117720), _violinPlot.ErrBar.Multiplier)
+                SetComboValueText(ComboBox22, StringTable.ReadString(117767), _violinPlot.ErrBar.CILevel)
+                SetComboValueText(ComboBox53, StringTable.ReadString(117796), _violinPlot.ErrBar.PercentileLow)
+                SetComboValueText(ComboBox4, StringTable.ReadString(117861), _violinPlot.ErrBar.PercentileHigh)
 
         End Select
 
@@ -688,7 +688,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
         SetCheckEnabled(CheckBoxControl22, PanelControl23, _violinPlot.ErrBar.ShowLine)
         SetCheckEnabled(CheckBoxControl26, Panel11, _violinPlot.ErrBar.ShowCrossBar)
 
-        SetComboIndexOnly(ComboBoxControl27, StringTable.GetString(117934), _violinPlot.ErrBar.LineDirection)
+        SetComboIndexOnly(ComboBoxControl27, StringTable.ReadString(117934), _violinPlot.ErrBar.LineDirection)
 
         ArrangeErrorBarControls()
 
@@ -758,7 +758,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
         SetCheckEnabled(CheckBox124, Panel85, _violinPlot.Legend.ValueLabels2(1).CustomTitle)
         SetCheckEnabled(CheckBox07, Panel032, _violinPlot.Legend.SymbolLabels(1).CustomTitle)
 
-        Dim LabelLine As String = StringTable.GetString(60160)
+        Dim LabelLine As String = StringTable.ReadString(60160)
 
         SetComboValueText(ComboBoxNc3, LabelLine, _violinPlot.Legend.Label.Text)
         SetComboValueText(ComboBox04, LabelLine, _violinPlot.Legend.Label2.Text)
@@ -817,8 +817,8 @@ Partial Public NotInheritable Class ViolinPlotFrm
 
         ' CStr formats YMin and YMax with the current culture, so the decimal separator follows
         ' the user's regional settings.
-        SetComboValueText(ComboBox01, StringTable.GetString(80702), CStr(_violinPlot.Ex.YMin))
-        SetComboValueText(ComboBox022, StringTable.GetString(80813), CStr(_violinPlot.Ex.YMax))
+        SetComboValueText(ComboBox01, StringTable.ReadString(80702), CStr(_violinPlot.Ex.YMin))
+        SetComboValueText(ComboBox022, StringTable.ReadString(80813), CStr(_violinPlot.Ex.YMax))
 
         WireButtonClick(Button18)
         WireButtonClick(Button17)
@@ -831,13 +831,13 @@ Partial Public NotInheritable Class ViolinPlotFrm
 
         SetSpinBoxValue(BinCountSpinBox2, _violinPlot.Legend.Transparency)
 
-        Dim LegWidthByColHeading As String = StringTable.GetString(117969)
-        Dim LegVertSpaceType As String = StringTable.GetString(60730)
-        Dim ShowSymbolsText As String = StringTable.GetString(118030)
-        Dim SquareSmoothing As String = StringTable.GetString(60919)
-        Dim LabelOrderText As String = StringTable.GetString(118081)
-        Dim LegEntryDirection As String = StringTable.GetString(61168)
-        Dim LegNumColumn As String = StringTable.GetString(61201)
+        Dim LegWidthByColHeading As String = StringTable.ReadString(117969)
+        Dim LegVertSpaceType As String = StringTable.ReadString(60730)
+        Dim ShowSymbolsText As String = StringTable.ReadString(118030)
+        Dim SquareSmoothing As String = StringTable.ReadString(60919)
+        Dim LabelOrderText As String = StringTable.ReadString(118081)
+        Dim LegEntryDirection As String = StringTable.ReadString(61168)
+        Dim LegNumColumn As String = StringTable.ReadString(61201)
 
         SetComboIndexOnly(ComboBox45, LegVertSpaceType, _violinPlot.Legend.VertSpacingType)
 
@@ -853,42 +853,42 @@ Partial Public NotInheritable Class ViolinPlotFrm
         ' here except Dot2 and ViolinPlot.
         Select Case _violinPlot.PlotType
             Case Enums.PlotKind.BoxPlot2
-                LegColorSource = StringTable.GetString(118188)
-                ColorSym = StringTable.GetString(118269)
-                SymDisplayText = StringTable.GetString(118324)
+                LegColorSource = StringTable.ReadString(118188)
+                ColorSym = StringTable.ReadString(118269)
+                SymDisplayText = StringTable.ReadString(118324)
 
-                ComboBox82.Tag = StringTable.GetString(118365)
-                ComboBox49.Tag = StringTable.GetString(116173)
-                ComboBox47.Tag = StringTable.GetString(116180)
+                ComboBox82.Tag = StringTable.ReadString(118365)
+                ComboBox49.Tag = StringTable.ReadString(116173)
+                ComboBox47.Tag = StringTable.ReadString(116180)
                 ResetLayout()
             ' Only ComboBox82 is retagged for this kind; ComboBox49 and ComboBox47 keep their
             ' previous tags.
             Case Enums.PlotKind.Density2
-                LegColorSource = StringTable.GetString(118188)
-                ColorSym = StringTable.GetString(118269)
-                SymDisplayText = StringTable.GetString(118324)
+                LegColorSource = StringTable.ReadString(118188)
+                ColorSym = StringTable.ReadString(118269)
+                SymDisplayText = StringTable.ReadString(118324)
 
-                ComboBox82.Tag = StringTable.GetString(118365)
+                ComboBox82.Tag = StringTable.ReadString(118365)
                 ResetLayout()
             Case Enums.PlotKind.Dot2
-                LegColorSource = StringTable.GetString(118426)
-                ColorSym = StringTable.GetString(118499)
-                SymDisplayText = StringTable.GetString(60753)
+                LegColorSource = StringTable.ReadString(118426)
+                ColorSym = StringTable.ReadString(118499)
+                SymDisplayText = StringTable.ReadString(60753)
 
-                ComboBox82.Tag = StringTable.GetString(30943)
-                ComboBox49.Tag = StringTable.GetString(109256)
-                ComboBox47.Tag = StringTable.GetString(109270)
+                ComboBox82.Tag = StringTable.ReadString(30943)
+                ComboBox49.Tag = StringTable.ReadString(109256)
+                ComboBox47.Tag = StringTable.ReadString(109270)
             Case Enums.PlotKind.ViolinPlot
-                LegColorSource = StringTable.GetString(118554)
-                ColorSym = StringTable.GetString(118269)
-                ComboBox82.Tag = StringTable.GetString(118613)
+                LegColorSource = StringTable.ReadString(118554)
+                ColorSym = StringTable.ReadString(118269)
+                ComboBox82.Tag = StringTable.ReadString(118613)
                 ' ComboBox49 is widened to twice ComboBox47 only in the violin case. Nothing in
                 ' this method narrows it again for other kinds.
                 ComboBox49.Width = ComboBox47.Width * 2
                 Select Case DataInputType
                     Case Enums._ProcDataInputType.Summary, Enums._ProcDataInputType.MeansPlot, Enums._ProcDataInputType.DiffsPlot, Enums._ProcDataInputType.DiffsPlot1
-                        ComboBox49.Tag = StringTable.GetString(118620)
-                        SymDisplayText = StringTable.GetString(118627)
+                        ComboBox49.Tag = StringTable.ReadString(118620)
+                        SymDisplayText = StringTable.ReadString(118627)
                         ' Maps the stored display code to this combo's item index, because the two
                         ' orders differ. For example, stored 3 becomes index 1 and stored 2
                         ' becomes index 6. Codes 7 and 8, and any unlisted code, fall back to
@@ -912,8 +912,8 @@ Partial Public NotInheritable Class ViolinPlotFrm
                                 GLabSymDisplayType = 0
                         End Select
                     Case Else
-                        ComboBox49.Tag = StringTable.GetString(118889)
-                        SymDisplayText = StringTable.GetString(118896)
+                        ComboBox49.Tag = StringTable.ReadString(118889)
+                        SymDisplayText = StringTable.ReadString(118896)
                         ' Same remapping over nine entries. For example, stored 7 becomes index 3
                         ' and stored 2 becomes index 8. An unlisted code falls back to index 0.
                         Select Case _violinPlot.Legend.GLabSymDisplayType
@@ -940,18 +940,18 @@ Partial Public NotInheritable Class ViolinPlotFrm
                         End Select
                 End Select
             Case Enums.PlotKind.Histogram2
-                LegColorSource = StringTable.GetString(119246)
-                ColorSym = StringTable.GetString(118269)
-                SymDisplayText = StringTable.GetString(118324)
+                LegColorSource = StringTable.ReadString(119246)
+                ColorSym = StringTable.ReadString(118269)
+                SymDisplayText = StringTable.ReadString(118324)
 
-                ComboBox82.Tag = StringTable.GetString(118419)
+                ComboBox82.Tag = StringTable.ReadString(118419)
                 ResetLayout()
             Case Enums.PlotKind.Percentile2
-                LegColorSource = StringTable.GetString(119297)
-                ColorSym = StringTable.GetString(118269)
-                SymDisplayText = StringTable.GetString(118324)
+                LegColorSource = StringTable.ReadString(119297)
+                ColorSym = StringTable.ReadString(118269)
+                SymDisplayText = StringTable.ReadString(118324)
 
-                ComboBox82.Tag = StringTable.GetString(118419)
+                ComboBox82.Tag = StringTable.ReadString(118419)
                 ResetLayout()
         End Select
 
@@ -972,26 +972,26 @@ Partial Public NotInheritable Class ViolinPlotFrm
         SetComboIndexOnly(ComboBox02, LegNumColumn, _violinPlot.Legend.NumColumns)
         SetComboIndexOnly(ComboBox03, LegEntryDirection, _violinPlot.Legend.EntryDirection)
 
-        SetComboIndexOnly(ComboBox12, StringTable.GetString(60469), _violinPlot.Legend.TLabColorSource)
-        SetComboIndexOnly(PaletteComboBox, StringTable.GetString(119350), _violinPlot.LegendBP.LabColorSource)
+        SetComboIndexOnly(ComboBox12, StringTable.ReadString(60469), _violinPlot.Legend.TLabColorSource)
+        SetComboIndexOnly(PaletteComboBox, StringTable.ReadString(119350), _violinPlot.LegendBP.LabColorSource)
 
-        SetComboIndexOnly(ScaleComboBox, StringTable.GetString(119399), _violinPlot.LegendBP.DisplayAs)
+        SetComboIndexOnly(ScaleComboBox, StringTable.ReadString(119399), _violinPlot.LegendBP.DisplayAs)
 
-        SetComboIndexOnly(ComboBoxSlot52, StringTable.GetString(117969), _violinPlot.Legend.TLabWidthSource)
+        SetComboIndexOnly(ComboBoxSlot52, StringTable.ReadString(117969), _violinPlot.Legend.TLabWidthSource)
 
         SetComboIndexOnly(MethodComboBox, ShowSymbolsText, _violinPlot.LegendBP.Lab(1).ShowSymbols)
-        SetComboIndexOnly(ComboBox96, StringTable.GetString(60469), _violinPlot.Legend.VLabColorSource)
+        SetComboIndexOnly(ComboBox96, StringTable.ReadString(60469), _violinPlot.Legend.VLabColorSource)
 
         SetComboIndexOnly(ComboBox14, LegWidthByColHeading, _violinPlot.Legend.VLabWidthSource)
 
-        SetComboIndexOnly(ComboBox108, StringTable.GetString(60539), _violinPlot.Legend.SLabColorSource)
+        SetComboIndexOnly(ComboBox108, StringTable.ReadString(60539), _violinPlot.Legend.SLabColorSource)
 
-        SetComboIndexOnly(GroupComboBox, StringTable.GetString(61312), _violinPlot.Legend.ActiveOnlyIfMultiGroups)
+        SetComboIndexOnly(GroupComboBox, StringTable.ReadString(61312), _violinPlot.Legend.ActiveOnlyIfMultiGroups)
 
-        SetComboIndexOnly(DropDownDensitySmoothType, StringTable.GetString(95339), _violinPlot.Density.SmoothMethod)
-        SetComboIndexOnly(DropDownDensityShape, StringTable.GetString(515211), _violinPlot.Density.Shape)
+        SetComboIndexOnly(DropDownDensitySmoothType, StringTable.ReadString(95339), _violinPlot.Density.SmoothMethod)
+        SetComboIndexOnly(DropDownDensityShape, StringTable.ReadString(515211), _violinPlot.Density.Shape)
 
-        SetComboIndexOnly(ComboBox56, StringTable.GetString(119688), _violinPlot.HP.Shape)
+        SetComboIndexOnly(ComboBox56, StringTable.ReadString(119688), _violinPlot.HP.Shape)
 
         UpdateSectionControls()
 
@@ -1043,7 +1043,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
         SetTextBoxText(1, TextBox3, _violinPlot.Legend.ValueLabels2(1).Title.Text)
         SetTextBoxText(1, TextBox02, _violinPlot.Legend.SymbolLabels(1).Title.Text)
         SetTextBoxText(1, TextBox1, _violinPlot.Legend.GroupLabels(1).TxT.Text)
-        SetComboValueText(LabelComboBox, StringTable.GetString(108328), _violinPlot.Legend.TextLabels(1).TxT.Text)
+        SetComboValueText(LabelComboBox, StringTable.ReadString(108328), _violinPlot.Legend.TextLabels(1).TxT.Text)
         SetTextBoxText(1, TextBox01, _violinPlot.Legend.ValueLabels2(1).TxT.Text)
         SetTextBoxText(1, TextBox03, _violinPlot.Legend.SymbolLabels(1).TxT.Text)
 
