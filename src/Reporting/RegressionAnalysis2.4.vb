@@ -5,18 +5,18 @@ Partial Friend NotInheritable Class RegressionAnalysis2
         StyleMapper.AppendLine(ParentPanel.RichTextBox_Notes, StringTable.ReadString(878010))
         ' With NoInt 0 this gives 2 and with NoInt 1 it gives 1. The leverage, moment and spread
         ' limits below all scale with this value.
-        DfCorrection = 2 - Regression.NoInt
-        ResidualDf = Regression.N - DfCorrection
-        TotalDf = Regression.N - DfCorrection - 1
+        DfCorrection = 2 - Regression.NoIntercept
+        ResidualDf = Regression.SampleCount - DfCorrection
+        TotalDf = Regression.SampleCount - DfCorrection - 1
         WeightedSquares = 0
         SquaredDiffSum = 0
-        If Regression.N > 0 Then
+        If Regression.SampleCount > 0 Then
             ' Example: DfCorrection 2 and N 50 give a leverage cutoff of 0.08, ThirdMoment 0.12
             ' and ModelSpread 2*Sqrt(0.04) = 0.4.
-            LeverageCutoff = 2 * DfCorrection / Regression.N
+            LeverageCutoff = 2 * DfCorrection / Regression.SampleCount
             MarkerSize = 2.5
-            ThirdMoment = 3 * DfCorrection / Regression.N
-            ModelSpread = 2 * Math.Sqrt(1 * DfCorrection / Regression.N)
+            ThirdMoment = 3 * DfCorrection / Regression.SampleCount
+            ModelSpread = 2 * Math.Sqrt(1 * DfCorrection / Regression.SampleCount)
         Else
             ' With no observations the limits are set to 100 instead of dividing by zero.
             LeverageCutoff = 100
@@ -32,10 +32,10 @@ Partial Friend NotInheritable Class RegressionAnalysis2
         UsedRowCount = Regression.NRowsUsed
         ' These arrays are filled from index 1, so index 0 is never used. Rows are expanded by
         ' frequency, so the total frequency of kept rows must not exceed N.
-        ReDim ResidualArray(CInt(Regression.N))
-        ReDim XValues(CInt(Regression.N))
-        ReDim YValues(CInt(Regression.N))
-        ReDim Weights(CInt(Regression.N))
+        ReDim ResidualArray(CInt(Regression.SampleCount))
+        ReDim XValues(CInt(Regression.SampleCount))
+        ReDim YValues(CInt(Regression.SampleCount))
+        ReDim Weights(CInt(Regression.SampleCount))
 
         MaxLag = 24
         ReDim SumCells(MaxLag)
@@ -46,7 +46,7 @@ Partial Friend NotInheritable Class RegressionAnalysis2
         For RowPosition = 1 To Regression.NRowsUsed
             StyleMapper.AppendLineEvery(500, RowPosition, ParentPanel.RichTextBox_Notes, StringTable.ReadString(570508) & CStr(RowPosition))
 
-            Call RegressionReport3.ReadRegressionInputs(Regression.RowUsed(RowPosition), Regression.NInV, Regression.Vt, ColumnCells, Regression.XV, Regression.YV, Regression.F_V, Regression.Wv, RowData.XValues, RowData.YValues, RowData.Frequency, RowData.Weights, MeanVector)
+            Call RegressionReport3.ReadRegressionInputs(Regression.RowUsed(RowPosition), Regression.VariableCount, Regression.ValueDescriptors, ColumnCells, Regression.XVariableIndex, Regression.YVariableIndex, Regression.FVariableIndex, Regression.Wv, RowData.XValues, RowData.YValues, RowData.Frequency, RowData.Weights, MeanVector)
             Call RegressionReport3.ComputeInfluenceDiagnostics(Regression, RowData)
 
             If Not (RowData.Residual = -1.7E+308) And RowData.Frequency >= 1 And RowData.Weights > 0 Then
@@ -101,7 +101,7 @@ Partial Friend NotInheritable Class RegressionAnalysis2
                 If Not IsDBNull(SumCells(ColumnIndex)) Then
                     ' Lags with index N - 5 or more are marked missing. With N = 10, lags 5 to 24
                     ' get the marker.
-                    If ColumnIndex < Regression.N - 5 Then
+                    If ColumnIndex < Regression.SampleCount - 5 Then
                         SumCells(ColumnIndex) = SumCells(ColumnIndex) / SumCells(0)
                     Else
                         SumCells(ColumnIndex) = -1.7E+308
@@ -112,18 +112,18 @@ Partial Friend NotInheritable Class RegressionAnalysis2
 
         StyleMapper.AppendLine(ParentPanel.RichTextBox_Notes, StringTable.ReadString(597025))
         Call CriticalValueTable.ResetOmnibusResult(NormTestB)
-        If Regression.N > 0 Then
-            Call RegressionReport3.ComputeEqualVariance(CInt(Regression.N), Regression.LevGroups, ResidualArray, XValues, Regression.Alpha, Regression.LT)
+        If Regression.SampleCount > 0 Then
+            Call RegressionReport3.ComputeEqualVariance(CInt(Regression.SampleCount), Regression.LevGroups, ResidualArray, XValues, Regression.Alpha, Regression.VarianceType)
             Call RegressionReport3.ComputeLackOfFit(XValues, YValues, Weights, Regression)
-            Call RegressionReport3.ComputeRegressionMoments(CInt(Regression.N), MomentSum, 0, ResidualArray, XValues, NormTestB.MaxMoments, MomentArray, StudentResiduals, ParentPanel)
+            Call RegressionReport3.ComputeRegressionMoments(CInt(Regression.SampleCount), MomentSum, 0, ResidualArray, XValues, NormTestB.MaxMoments, MomentArray, StudentResiduals, ParentPanel)
             Call CriticalValueTable.ComputeMomentTests(MomentSum, MomentArray, StudentResiduals, NormTestB)
             ' The sort reorders ResidualArray without reordering XValues. For this reason, the
             ' equal-variance, lack-of-fit and moment steps, which pair the two arrays, must run
             ' before it. Shapiro-Wilk and Anderson-Darling then read the sorted residuals.
-            Call ArraySorter.SortLeadingDoubles(CInt(Regression.N), ResidualArray)
-            Call ShapiroWilk.ShapiroWilkTest(CInt(Regression.N), ResidualArray, Regression.SWilk, Regression.SWilkProb, NormalityFlag)
+            Call ArraySorter.SortLeadingDoubles(CInt(Regression.SampleCount), ResidualArray)
+            Call ShapiroWilk.ShapiroWilkTest(CInt(Regression.SampleCount), ResidualArray, Regression.SWilk, Regression.SWilkProb, NormalityFlag)
 
-            Call ShapiroWilk.AndersonDarlingTest(CInt(Regression.N), ResidualArray, 2, Regression.AD, Regression.ADProb, NormalityFlag)
+            Call ShapiroWilk.AndersonDarlingTest(CInt(Regression.SampleCount), ResidualArray, 2, Regression.AndersonDarlingStatistic, Regression.ADProb, NormalityFlag)
             ChartHelpers.PollForCancel()
 
         End If
@@ -143,25 +143,25 @@ Partial Friend NotInheritable Class RegressionAnalysis2
         'Compute DW Statistic
         If Math.Abs(WeightedSquares) > GlobalSettings.ChartScale Then
             ' Example: a squared difference sum of 3.2 over a weighted square sum of 2 gives 1.6.
-            Regression.DW.DW = SquaredDiffSum / WeightedSquares
+            Regression.DurbinWatsonTest.DW = SquaredDiffSum / WeightedSquares
         Else
             ' ZWarn decides the third title line in BuildReport, so ComputeDiagnostics must run
             ' first.
             Regression.ZWarn = 1
-            Regression.DW.DW = -1.7E+308
+            Regression.DurbinWatsonTest.DW = -1.7E+308
         End If
     End Sub
 
     Private Sub BuildReport()
         MainReport.Ptt.Title = TitleLines(1)
-        MainReport.Ptt.Line1a = StringTable.ReadString(981933) & Regression.Collab(Regression.Yp) & StringTable.ReadString(981968) & Regression.Collab(Regression.Xp)
+        MainReport.Ptt.Line1a = StringTable.ReadString(981933) & Regression.Collab(Regression.YPartition) & StringTable.ReadString(981968) & Regression.Collab(Regression.XPartition)
         MainReport.Ptt.Line1b = ""
         ' When neither a weight nor a frequency variable is set, Line2a keeps its previous value.
-        If Regression.Wv > 0 And Regression.F_V > 0 Then
+        If Regression.Wv > 0 And Regression.FVariableIndex > 0 Then
             MainReport.Ptt.Line2a = StringTable.ReadString(982011) & Regression.Collab(Regression.WP) & StringTable.ReadString(982030) & Regression.Collab(Regression.FP)
         ElseIf Regression.Wv > 0 Then
             MainReport.Ptt.Line2a = StringTable.ReadString(982011) & Regression.Collab(Regression.WP)
-        ElseIf Regression.F_V > 0 Then
+        ElseIf Regression.FVariableIndex > 0 Then
             MainReport.Ptt.Line2a = StringTable.ReadString(982065) & Regression.Collab(Regression.FP)
         End If
 

@@ -7,17 +7,17 @@ Partial Friend NotInheritable Class RegressionReport2
 
 		' Parameter count: 2 when NoInt is 0, 1 when an intercept is left out. The cutoffs and
 		' degrees of freedom below depend on it.
-		_meanValue = 2 - _regression.NoInt
-		_scaleFactor = _regression.N - _meanValue
-		_offset = _regression.N - _meanValue - 1
+		_meanValue = 2 - _regression.NoIntercept
+		_scaleFactor = _regression.SampleCount - _meanValue
+		_offset = _regression.SampleCount - _meanValue - 1
 		_yMin = 0
 		_scaledValue = 0
 
-		If (_regression.N > 0) Then
-			_residualSum = 2 * _meanValue / _regression.N
+		If (_regression.SampleCount > 0) Then
+			_residualSum = 2 * _meanValue / _regression.SampleCount
 			_weightValue = 2.5
-			_sumXY = 3 * _meanValue / _regression.N
-			_lowerBound = 2 * System.Math.Sqrt(1 * _meanValue / _regression.N)
+			_sumXY = 3 * _meanValue / _regression.SampleCount
+			_lowerBound = 2 * System.Math.Sqrt(1 * _meanValue / _regression.SampleCount)
 		Else
 			' With no observations, 100 replaces each cutoff so nothing divides by zero.
 			_residualSum = 100
@@ -37,10 +37,10 @@ Partial Friend NotInheritable Class RegressionReport2
 
 		' These arrays are 1-based and filled once per unit of Frequency, so N must cover the
 		' summed frequencies.
-		ReDim _residualValues(_regression.N)
-		ReDim _rankedY(_regression.N)
-		ReDim _scoresBuffer(_regression.N)
-		ReDim _observationWeights(_regression.N)
+		ReDim _residualValues(_regression.SampleCount)
+		ReDim _rankedY(_regression.SampleCount)
+		ReDim _scoresBuffer(_regression.SampleCount)
+		ReDim _observationWeights(_regression.SampleCount)
 		_binCount = 24
 		' Holds lag 0 to 24 residual cross-product sums. Lag 0 is the plain sum of squares.
 		ReDim _plotObjects(_binCount)
@@ -51,7 +51,7 @@ Partial Friend NotInheritable Class RegressionReport2
 		Dim grpi0 As Integer = 0
 		For _stepCount = 1 To _regression.NRowsUsed
 			StyleMapper.AppendLineEvery(500, _stepCount, _panelForm.RichTextBox_Notes, StringTable.ReadString(570508) & CStr(_stepCount))
-			RegressionReport3.ReadRegressionInputs((_regression.RowUsed(_stepCount)), _regression.NInV, _regression.Vt, _colValues, _regression.XV, _regression.YV, _regression.F_V, _regression.Wv, _rowData.X, _rowData.Y, _rowData.Frequency, _rowData.Weight, _rowValues)
+			RegressionReport3.ReadRegressionInputs((_regression.RowUsed(_stepCount)), _regression.VariableCount, _regression.ValueDescriptors, _colValues, _regression.XVariableIndex, _regression.YVariableIndex, _regression.FVariableIndex, _regression.Wv, _rowData.X, _rowData.Y, _rowData.Frequency, _rowData.Weight, _rowValues)
 			RegressionReport3.ComputeInfluenceDiagnostics(_regression, _rowData)
 			If _rowData.Residual <> -1.7E+308 And _rowData.Frequency >= 1 And _rowData.Weight > 0 Then
 				For _rowIndex = 1 To _rowData.Frequency
@@ -147,7 +147,7 @@ Partial Friend NotInheritable Class RegressionReport2
 							Case 17
 								ProcDataHelpers.StoreDouble(_rowData.Dffits, _regression.RowUsed(_stepCount), _rowIndex, 0)
 							Case 18
-								If (_regression.NoInt = 0) Then
+								If (_regression.NoIntercept = 0) Then
 									ProcDataHelpers.StoreDouble(_rowData.DfBetas(0), _regression.RowUsed(_stepCount), _rowIndex, 0)
 									ProcDataHelpers.StoreDouble(_rowData.DfBetas(1), _regression.RowUsed(_stepCount), _rowIndex, 1)
 								Else
@@ -173,16 +173,16 @@ Partial Friend NotInheritable Class RegressionReport2
 
 		If (GlobalSettings.CurrentProcDataStorage.IsEnabled(24)) Then
 
-			_regression.Loess.N = CInt(_regression.N)
+			_regression.Loess.N = CInt(_regression.SampleCount)
 			' Span = floor(Frac*N)+1, limited to the range 3 to N. For example, Frac 0.5 with N =
 			' 20 gives 11. When N < 3, the span ends up N.
-			_regression.Loess.Q = CInt(Int(_regression.Loess.Frac * _regression.N) + 1)
+			_regression.Loess.Q = CInt(Int(_regression.Loess.Frac * _regression.SampleCount) + 1)
 			If (_regression.Loess.Q < 3) Then _regression.Loess.Q = 3
-			If (_regression.Loess.Q > _regression.N) Then _regression.Loess.Q = CInt(_regression.N)
+			If (_regression.Loess.Q > _regression.SampleCount) Then _regression.Loess.Q = CInt(_regression.SampleCount)
 
 			For _stepCount = 1 To _regression.NRowsUsed
 				StyleMapper.AppendLineEvery(500, _stepCount, _panelForm.RichTextBox_Notes, StringTable.ReadString(570508) & CStr(_stepCount))
-				RegressionReport3.ReadRegressionInputs((_regression.RowUsed(_stepCount)), _regression.NInV, _regression.Vt, _colValues, _regression.XV, _regression.YV, _regression.F_V, _regression.Wv, _rowData.X, _rowData.Y, _rowData.Frequency, _rowData.Weight, _rowValues)
+				RegressionReport3.ReadRegressionInputs((_regression.RowUsed(_stepCount)), _regression.VariableCount, _regression.ValueDescriptors, _colValues, _regression.XVariableIndex, _regression.YVariableIndex, _regression.FVariableIndex, _regression.Wv, _rowData.X, _rowData.Y, _rowData.Frequency, _rowData.Weight, _rowValues)
 
 				' Rows with a missing X get no Loess value.
 				If (_rowData.X <> -1.7E+308) Then
@@ -198,7 +198,7 @@ Partial Friend NotInheritable Class RegressionReport2
 		If (_plotObjects(0) > GlobalSettings.ChartScale) Then
 			For _rowIndex = 1 To _binCount
 				If (Not (IsDBNull(_plotObjects(_rowIndex)))) Then
-					If (_rowIndex < _regression.N - 5) Then
+					If (_rowIndex < _regression.SampleCount - 5) Then
 						_plotObjects(_rowIndex) = _plotObjects(_rowIndex) / _plotObjects(0)
 					Else
 						_plotObjects(_rowIndex) = -1.7E+308
@@ -210,17 +210,17 @@ Partial Friend NotInheritable Class RegressionReport2
 
 
 		CriticalValueTable.ResetOmnibusResult(_normalityResults)
-		If (_regression.N > 0) Then
-			RegressionReport3.ComputeEqualVariance(CInt(_regression.N), _regression.LevGroups, _residualValues, _rankedY, _regression.Alpha, _regression.LT)
+		If (_regression.SampleCount > 0) Then
+			RegressionReport3.ComputeEqualVariance(CInt(_regression.SampleCount), _regression.LevGroups, _residualValues, _rankedY, _regression.Alpha, _regression.VarianceType)
 			RegressionReport3.ComputeLackOfFit(_rankedY, _scoresBuffer, _observationWeights, _regression)
-			RegressionReport3.ComputeRegressionMoments(CInt(_regression.N), _cumulativeSum, 0, _residualValues, _rankedY, _normalityResults.MaxMoments, _expectedValues, _weightVector, _panelForm)
+			RegressionReport3.ComputeRegressionMoments(CInt(_regression.SampleCount), _cumulativeSum, 0, _residualValues, _rankedY, _normalityResults.MaxMoments, _expectedValues, _weightVector, _panelForm)
 			CriticalValueTable.ComputeMomentTests(_cumulativeSum, _expectedValues, _weightVector, _normalityResults)
 			' Sorting reorders _residualValues apart from _rankedY. It must stay after the paired
 			' equal-variance, lack-of-fit and moment steps, and before Shapiro-Wilk and
 			' Anderson-Darling.
-			ArraySorter.SortLeadingDoubles(CInt(_regression.N), _residualValues)
-			ShapiroWilk.ShapiroWilkTest(CInt(_regression.N), _residualValues, _regression.SWilk, _regression.SWilkProb, _rowCounter)
-			ShapiroWilk.AndersonDarlingTest(CInt(_regression.N), _residualValues, 2, _regression.AD, _regression.ADProb, _rowCounter)
+			ArraySorter.SortLeadingDoubles(CInt(_regression.SampleCount), _residualValues)
+			ShapiroWilk.ShapiroWilkTest(CInt(_regression.SampleCount), _residualValues, _regression.SWilk, _regression.SWilkProb, _rowCounter)
+			ShapiroWilk.AndersonDarlingTest(CInt(_regression.SampleCount), _residualValues, 2, _regression.AndersonDarlingStatistic, _regression.ADProb, _rowCounter)
 
 			ChartHelpers.PollForCancel()
 		End If
@@ -241,11 +241,11 @@ Partial Friend NotInheritable Class RegressionReport2
 		If (System.Math.Abs(_yMin) > GlobalSettings.ChartScale) Then
 			' DW = sum of squared successive differences / sum of squared residuals. For example,
 			' 36/18 = 2.
-			_regression.DW.DW = _scaledValue / _yMin
+			_regression.DurbinWatsonTest.DW = _scaledValue / _yMin
 		Else
 			' A near-zero denominator flags a warning instead of dividing.
 			_regression.ZWarn = 1
-			_regression.DW.DW = -1.7E+308
+			_regression.DurbinWatsonTest.DW = -1.7E+308
 		End If
 	End Sub
 

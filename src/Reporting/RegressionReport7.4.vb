@@ -8,11 +8,11 @@ Namespace Reporting
             StyleMapper.AppendLine(_panel.RichTextBox_Notes, StringTable.ReadString(878010))
 
             ' Number of fitted coefficients: 2 with an intercept and 1 when NoInt is 1.
-            _alpha = 2 - _linReg.NoInt
+            _alpha = 2 - _linReg.NoIntercept
 
-            _fStatistic = _linReg.N - _alpha
+            _fStatistic = _linReg.SampleCount - _alpha
 
-            _rSquared = _linReg.N - _alpha - 1
+            _rSquared = _linReg.SampleCount - _alpha - 1
 
             _marginValue = 0
 
@@ -20,15 +20,15 @@ Namespace Reporting
 
             ' Cutoffs scale with alpha / N. For N = 50 and alpha = 2: 0.08, 0.12 and 2 *
             ' Sqrt(0.04) = 0.4. When N is 0, a fixed 100 avoids dividing by zero.
-            If _linReg.N > 0 Then
+            If _linReg.SampleCount > 0 Then
 
-                _tolerance = 2 * _alpha / _linReg.N
+                _tolerance = 2 * _alpha / _linReg.SampleCount
 
                 _logLikelihood = 2.5
 
-                _sumXY = 3 * _alpha / _linReg.N
+                _sumXY = 3 * _alpha / _linReg.SampleCount
 
-                _residualSum = 2 * System.Math.Sqrt(1.0# * _alpha / _linReg.N)
+                _residualSum = 2 * System.Math.Sqrt(1.0# * _alpha / _linReg.SampleCount)
 
             Else
 
@@ -53,13 +53,13 @@ Namespace Reporting
 
             _outputColumn = _linReg.NRowsUsed
 
-            ReDim _standardErrors(CInt(_linReg.N))
+            ReDim _standardErrors(CInt(_linReg.SampleCount))
 
-            ReDim _xValues(CInt(_linReg.N))
+            ReDim _xValues(CInt(_linReg.SampleCount))
 
-            ReDim ResponseMatrix(CInt(_linReg.N))
+            ReDim ResponseMatrix(CInt(_linReg.SampleCount))
 
-            ReDim ItemVariances(CInt(_linReg.N))
+            ReDim ItemVariances(CInt(_linReg.SampleCount))
 
             _rowsTotal = 24
 
@@ -77,7 +77,7 @@ Namespace Reporting
 
                 currentRow = _linReg.RowUsed(_rowIndex)
 
-                RegressionReport3.ReadRegressionInputs(currentRow, _linReg.NInV, _linReg.Vt, _dataCells, _linReg.XV, _linReg.YV, _linReg.F_V, _linReg.Wv, _currentRow.XValue, _currentRow.YValue, _currentRow.Frequency, _currentRow.Weight, _yValues)
+                RegressionReport3.ReadRegressionInputs(currentRow, _linReg.VariableCount, _linReg.ValueDescriptors, _dataCells, _linReg.XVariableIndex, _linReg.YVariableIndex, _linReg.FVariableIndex, _linReg.Wv, _currentRow.XValue, _currentRow.YValue, _currentRow.Frequency, _currentRow.Weight, _yValues)
 
                 RegressionReport3.ComputeInfluenceDiagnostics(_linReg, _currentRow)
 
@@ -227,7 +227,7 @@ Namespace Reporting
                                 Case 18
                                     ' With an intercept both DFBETAS go to two columns. Without
                                     ' one, only index 1 is stored.
-                                    If _linReg.NoInt = 0 Then
+                                    If _linReg.NoIntercept = 0 Then
                                         ProcDataHelpers.StoreDouble(_currentRow.Dfbetas(0), _linReg.RowUsed(_rowIndex), Index, 0)
                                         ProcDataHelpers.StoreDouble(_currentRow.Dfbetas(1), _linReg.RowUsed(_rowIndex), Index, 1)
                                     Else
@@ -267,17 +267,17 @@ Namespace Reporting
             'Perform Loess operations
             If GlobalSettings.CurrentProcDataStorage.IsEnabled(24) Then
 
-                _linReg.Loess.N = _linReg.N
+                _linReg.Loess.N = _linReg.SampleCount
 
                 ' Span size, kept between 3 and N. For Frac 0.3 and N = 50, Q = 16. When N is
                 ' below 3, the second clamp sets Q to N.
-                _linReg.Loess.Q = Int(_linReg.Loess.Frac * _linReg.N) + 1
+                _linReg.Loess.Q = Int(_linReg.Loess.Frac * _linReg.SampleCount) + 1
 
                 If _linReg.Loess.Q < 3 Then
                     _linReg.Loess.Q = 3
                 End If
-                If _linReg.Loess.Q > _linReg.N Then
-                    _linReg.Loess.Q = _linReg.N
+                If _linReg.Loess.Q > _linReg.SampleCount Then
+                    _linReg.Loess.Q = _linReg.SampleCount
                 End If
 
                 For _rowIndex = 1 To _linReg.NRowsUsed
@@ -286,7 +286,7 @@ Namespace Reporting
 
                     currentRow = _linReg.RowUsed(_rowIndex)
 
-                    RegressionReport3.ReadRegressionInputs(currentRow, _linReg.NInV, _linReg.Vt, _dataCells, _linReg.XV, _linReg.YV, _linReg.F_V, _linReg.Wv, _currentRow.XValue, _currentRow.YValue, _currentRow.Frequency, _currentRow.Weight, _yValues)
+                    RegressionReport3.ReadRegressionInputs(currentRow, _linReg.VariableCount, _linReg.ValueDescriptors, _dataCells, _linReg.XVariableIndex, _linReg.YVariableIndex, _linReg.FVariableIndex, _linReg.Wv, _currentRow.XValue, _currentRow.YValue, _currentRow.Frequency, _currentRow.Weight, _yValues)
 
                     ' Rows with a missing x get no loess value.
                     If _currentRow.XValue <> -1.7E+308 Then
@@ -311,7 +311,7 @@ Namespace Reporting
 
                         ' A lag at or beyond N - 5 has too few pairs and is marked missing. For N
                         ' = 20, lags 15 to 24 get -1.7E+308.
-                        If Index < _linReg.N - 5 Then
+                        If Index < _linReg.SampleCount - 5 Then
 
                             Values(Index) = Values(Index) / Values(0)
                         Else
@@ -332,13 +332,13 @@ Namespace Reporting
             'Initialize normality test
             CriticalValueTable.ResetOmnibusResult(_normTest)
 
-            If _linReg.N > 0 Then
+            If _linReg.SampleCount > 0 Then
 
-                RegressionReport3.ComputeEqualVariance(CInt(_linReg.N), _linReg.LevGroups, _standardErrors, _xValues, _linReg.Alpha, _linReg.LT)
+                RegressionReport3.ComputeEqualVariance(CInt(_linReg.SampleCount), _linReg.LevGroups, _standardErrors, _xValues, _linReg.Alpha, _linReg.VarianceType)
 
                 RegressionReport3.ComputeLackOfFit(_xValues, ResponseMatrix, ItemVariances, _linReg)
 
-                RegressionReport3.ComputeRegressionMoments(CInt(_linReg.N), _minValueOffset, 0, _standardErrors, _xValues, _normTest.MaxMoments, _scaledValues, _weights, _panel)
+                RegressionReport3.ComputeRegressionMoments(CInt(_linReg.SampleCount), _minValueOffset, 0, _standardErrors, _xValues, _normTest.MaxMoments, _scaledValues, _weights, _panel)
 
                 'Perform the tests of normality
                 CriticalValueTable.ComputeMomentTests(_minValueOffset, _scaledValues, _weights, _normTest)
@@ -346,11 +346,11 @@ Namespace Reporting
                 ' This sort reorders the residuals in place and breaks their pairing with
                 ' _xValues. It must stay after the equal-variance, lack-of-fit and moment calls,
                 ' which use that pairing.
-                ArraySorter.SortLeadingDoubles(CInt(_linReg.N), _standardErrors)
+                ArraySorter.SortLeadingDoubles(CInt(_linReg.SampleCount), _standardErrors)
 
-                ShapiroWilk.ShapiroWilkTest(CInt(_linReg.N), _standardErrors, _linReg.SWilk, _linReg.SWilkProb, _column)
+                ShapiroWilk.ShapiroWilkTest(CInt(_linReg.SampleCount), _standardErrors, _linReg.SWilk, _linReg.SWilkProb, _column)
 
-                ShapiroWilk.AndersonDarlingTest(CInt(_linReg.N), _standardErrors, 2, _linReg.AD, _linReg.ADProb, _column)
+                ShapiroWilk.AndersonDarlingTest(CInt(_linReg.SampleCount), _standardErrors, 2, _linReg.AndersonDarlingStatistic, _linReg.ADProb, _column)
 
                 ChartHelpers.PollForCancel()
 
@@ -376,12 +376,12 @@ Namespace Reporting
             ' instead.
             If System.Math.Abs(_marginValue) > GlobalSettings.ChartScale Then
 
-                _linReg.DW.DW = _partialSum / _marginValue
+                _linReg.DurbinWatsonTest.DW = _partialSum / _marginValue
 
             Else
 
                 _linReg.ZWarn = 1
-                _linReg.DW.DW = -1.7E+308
+                _linReg.DurbinWatsonTest.DW = -1.7E+308
 
             End If
 

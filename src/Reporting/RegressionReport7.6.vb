@@ -170,8 +170,8 @@ Partial Friend NotInheritable Class RegressionReport7
                     ' RowUsed maps the loop position to the data row. That row number, not the
                     ' loop index, is printed in column 1 of the listing.
                     R1 = _linReg.RowUsed(_rowIndex)
-                    RegressionReport3.ReadRegressionInputs(R1, _linReg.NInV, _linReg.Vt, _dataCells, _
-                                  _linReg.XV, _linReg.YV, _linReg.F_V, _linReg.Wv, _
+                    RegressionReport3.ReadRegressionInputs(R1, _linReg.VariableCount, _linReg.ValueDescriptors, _dataCells, _
+                                  _linReg.XVariableIndex, _linReg.YVariableIndex, _linReg.FVariableIndex, _linReg.Wv, _
                                   _currentRow._xValues, _currentRow.ResponseMatrix, _currentRow.Frequency, _currentRow.ItemVariances, _yValues)
                     ' Diagnostics are computed only after this row's inputs have been read into
                     ' _currentRow.
@@ -201,13 +201,13 @@ Partial Friend NotInheritable Class RegressionReport7
                     '
                     PassCount = PassCount + 1
                     Results(1) = _linReg.RowUsed(_rowIndex)
-                    Results(2) = ListSamples.FormatNumberValue(_currentRow._xValues, _linReg.FmtX)
-                    Results(3) = ListSamples.FormatNumberValue(_currentRow.ResponseMatrix, _linReg.FmtY)
-                    Results(4) = ListSamples.FormatNumberValue(_currentRow._cacheObject, _linReg.FmtY)
-                    Results(5) = ListSamples.FormatNumberValue(_currentRow.MeanLimits.StdError, _linReg.FmtSE)
-                    Results(6) = ListSamples.FormatNumberValue(_currentRow.MeanLimits.Lower, _linReg.FmtY)
-                    Results(7) = ListSamples.FormatNumberValue(_currentRow.MeanLimits.Upper, _linReg.FmtY)
-                    AutoReportModule.AppendValues(Results(1), _linReg.Dbl, Results(2), _linReg.Dbl, Results(3), _linReg.Dbl, Results(4), _linReg.Dbl, Results(5), _linReg.Dbl, Results(6), _linReg.Dbl, Results(7), _linReg.Dbl, _reportState, "", 0)
+                    Results(2) = ListSamples.FormatNumberValue(_currentRow._xValues, _linReg.FormatX)
+                    Results(3) = ListSamples.FormatNumberValue(_currentRow.ResponseMatrix, _linReg.FormatY)
+                    Results(4) = ListSamples.FormatNumberValue(_currentRow._cacheObject, _linReg.FormatY)
+                    Results(5) = ListSamples.FormatNumberValue(_currentRow.MeanLimits.StdError, _linReg.FormatStandardError)
+                    Results(6) = ListSamples.FormatNumberValue(_currentRow.MeanLimits.Lower, _linReg.FormatY)
+                    Results(7) = ListSamples.FormatNumberValue(_currentRow.MeanLimits.Upper, _linReg.FormatY)
+                    AutoReportModule.AppendValues(Results(1), _linReg.DoubleFlag, Results(2), _linReg.DoubleFlag, Results(3), _linReg.DoubleFlag, Results(4), _linReg.DoubleFlag, Results(5), _linReg.DoubleFlag, Results(6), _linReg.DoubleFlag, Results(7), _linReg.DoubleFlag, _reportState, "", 0)
 
                     '                (End of current case 1)
 
@@ -218,13 +218,13 @@ Partial Friend NotInheritable Class RegressionReport7
                     If PassCount = 0 Then Call RegressionReport3.WriteSection(1, _displayMode, _linReg, _rulers, _reportState, _sectionTitles)
                     PassCount = PassCount + 1
                     Results(1) = _linReg.RowUsed(_rowIndex)
-                    Results(2) = ListSamples.FormatNumberValue(_currentRow._xValues, _linReg.FmtX)
-                    Results(3) = ListSamples.FormatNumberValue(_currentRow.ResponseMatrix, _linReg.FmtY)
-                    Results(4) = ListSamples.FormatNumberValue(_currentRow._cacheObject, _linReg.FmtY)
-                    Results(5) = ListSamples.FormatNumberValue(_currentRow.IndividualLimits.StdError, _linReg.FmtSE)
-                    Results(6) = ListSamples.FormatNumberValue(_currentRow.IndividualLimits.Lower, _linReg.FmtY)
-                    Results(7) = ListSamples.FormatNumberValue(_currentRow.IndividualLimits.Upper, _linReg.FmtY)
-                    AutoReportModule.AppendValues(Results(1), _linReg.Dbl, Results(2), _linReg.Dbl, Results(3), _linReg.Dbl, Results(4), _linReg.Dbl, Results(5), _linReg.Dbl, Results(6), _linReg.Dbl, Results(7), _linReg.Dbl, _reportState, "", 0)
+                    Results(2) = ListSamples.FormatNumberValue(_currentRow._xValues, _linReg.FormatX)
+                    Results(3) = ListSamples.FormatNumberValue(_currentRow.ResponseMatrix, _linReg.FormatY)
+                    Results(4) = ListSamples.FormatNumberValue(_currentRow._cacheObject, _linReg.FormatY)
+                    Results(5) = ListSamples.FormatNumberValue(_currentRow.IndividualLimits.StdError, _linReg.FormatStandardError)
+                    Results(6) = ListSamples.FormatNumberValue(_currentRow.IndividualLimits.Lower, _linReg.FormatY)
+                    Results(7) = ListSamples.FormatNumberValue(_currentRow.IndividualLimits.Upper, _linReg.FormatY)
+                    AutoReportModule.AppendValues(Results(1), _linReg.DoubleFlag, Results(2), _linReg.DoubleFlag, Results(3), _linReg.DoubleFlag, Results(4), _linReg.DoubleFlag, Results(5), _linReg.DoubleFlag, Results(6), _linReg.DoubleFlag, Results(7), _linReg.DoubleFlag, _reportState, "", 0)
                     'End case 2
 
                 Case 3
@@ -234,18 +234,18 @@ Partial Friend NotInheritable Class RegressionReport7
                     If PassCount = 0 Then Call RegressionReport3.WriteSection(1, _displayMode, _linReg, _rulers, _reportState, _sectionTitles)
                     PassCount = PassCount + 1
                     Results(1) = _linReg.RowUsed(_rowIndex)
-                    Results(2) = ListSamples.FormatNumberValue(_currentRow._xValues, _linReg.FmtX)
-                    Results(3) = ListSamples.FormatNumberValue(_currentRow.ResponseMatrix, _linReg.FmtY)
-                    Results(4) = ListSamples.FormatNumberValue(_currentRow._cacheObject, _linReg.FmtY)
+                    Results(2) = ListSamples.FormatNumberValue(_currentRow._xValues, _linReg.FormatX)
+                    Results(3) = ListSamples.FormatNumberValue(_currentRow.ResponseMatrix, _linReg.FormatY)
+                    Results(4) = ListSamples.FormatNumberValue(_currentRow._cacheObject, _linReg.FormatY)
                     Results(5) = ListSamples.FormatNumberValue(_currentRow.Residual, _linReg.FmtRes)
-                    Results(6) = ListSamples.FormatNumberValue(_currentRow.StdResidual, _linReg.FmtStd)
+                    Results(6) = ListSamples.FormatNumberValue(_currentRow.StdResidual, _linReg.FormatStandardDeviation)
                     ' The percentage is formed only when |Y| exceeds ChartScale and neither value
                     ' is the sentinel, which keeps near-zero responses out of the divisor. A
                     ' residual of 2 with Y of 40 gives 5. Otherwise column 7 stays empty.
                     If System.Math.Abs(_currentRow.ResponseMatrix) > GlobalSettings.ChartScale And _currentRow.ResponseMatrix <> -1.7E+308 And _currentRow.Residual <> -1.7E+308 Then
-                        Results(7) = ListSamples.FormatNumberValue(System.Math.Abs(_currentRow.Residual / _currentRow.ResponseMatrix) * 100, _linReg.FmtPr) 'not the residual
+                        Results(7) = ListSamples.FormatNumberValue(System.Math.Abs(_currentRow.Residual / _currentRow.ResponseMatrix) * 100, _linReg.FormatProbability) 'not the residual
                     End If
-                    AutoReportModule.AppendValues(Results(1), _linReg.Dbl, Results(2), _linReg.Dbl, Results(3), _linReg.Dbl, Results(4), _linReg.Dbl, Results(5), _linReg.Dbl, Results(6), _linReg.Dbl, Results(7), _linReg.Dbl, _reportState, "", 0)
+                    AutoReportModule.AppendValues(Results(1), _linReg.DoubleFlag, Results(2), _linReg.DoubleFlag, Results(3), _linReg.DoubleFlag, Results(4), _linReg.DoubleFlag, Results(5), _linReg.DoubleFlag, Results(6), _linReg.DoubleFlag, Results(7), _linReg.DoubleFlag, _reportState, "", 0)
                     'End case 3
 
                 Case 4
@@ -258,28 +258,28 @@ Partial Friend NotInheritable Class RegressionReport7
                     If PassCount = 0 Then Call RegressionReport3.WriteSection(1, _displayMode, _linReg, _rulers, _reportState, _sectionTitles)
                     PassCount = PassCount + 1
                     Results(1) = _linReg.RowUsed(_rowIndex)
-                    Results(2) = ListSamples.FormatNumberValue(_currentRow._xValues, _linReg.FmtX)
+                    Results(2) = ListSamples.FormatNumberValue(_currentRow._xValues, _linReg.FormatX)
                     Results(3) = ListSamples.FormatNumberValue(_currentRow.Residual, _linReg.FmtRes)
-                    Results(4) = ListSamples.FormatNumberValue(_currentRow.RStudent, _linReg.FmtStd)
+                    Results(4) = ListSamples.FormatNumberValue(_currentRow.RStudent, _linReg.FormatStandardDeviation)
                     If System.Math.Abs(_currentRow.RStudent) > 2.0# And _currentRow.RStudent <> -1.7E+308 Then
                         Results(4) = StringTable.ReadString(975553) & Results(4)
                     End If
-                    Results(5) = ListSamples.FormatNumberValue(_currentRow._pendingValue, _linReg.FmtStd)
-                    If _linReg.N > 1.0# Then
+                    Results(5) = ListSamples.FormatNumberValue(_currentRow._pendingValue, _linReg.FormatStandardDeviation)
+                    If _linReg.SampleCount > 1.0# Then
                         ' Leverage is marked above 4 / N, for example above 0.08 when N = 50. The
                         ' N > 1 test above keeps the limit from being formed for N of 1 or less.
-                        If Math.Abs(_currentRow._pendingValue) > 4.0# / _linReg.N And _currentRow._pendingValue > -1.7E+308 Then
+                        If Math.Abs(_currentRow._pendingValue) > 4.0# / _linReg.SampleCount And _currentRow._pendingValue > -1.7E+308 Then
                             Results(5) = StringTable.ReadString(975553) & Results(5)
                         End If
                     End If
-                    Results(6) = ListSamples.FormatNumberValue(_currentRow.CooksD, _linReg.FmtStd)
+                    Results(6) = ListSamples.FormatNumberValue(_currentRow.CooksD, _linReg.FormatStandardDeviation)
                     ' Mode 4 marks Cook's D only above 1. Modes 5, 7 and 8 use two markers, at 0.5
                     ' and 1.
                     If System.Math.Abs(_currentRow.CooksD) > 1.0# And _currentRow.CooksD <> -1.7E+308 Then
                         Results(6) = StringTable.ReadString(975553) & Results(6)
                     End If
-                    Results(7) = ListSamples.FormatNumberValue(_currentRow.PredictedStdError, _linReg.FmtSE)
-                    AutoReportModule.AppendValues(Results(1), _linReg.Dbl, Results(2), _linReg.Dbl, Results(3), _linReg.Dbl, Results(4), _linReg.Dbl, Results(5), _linReg.Dbl, Results(6), _linReg.Dbl, Results(7), _linReg.Dbl, _reportState, "", 0)
+                    Results(7) = ListSamples.FormatNumberValue(_currentRow.PredictedStdError, _linReg.FormatStandardError)
+                    AutoReportModule.AppendValues(Results(1), _linReg.DoubleFlag, Results(2), _linReg.DoubleFlag, Results(3), _linReg.DoubleFlag, Results(4), _linReg.DoubleFlag, Results(5), _linReg.DoubleFlag, Results(6), _linReg.DoubleFlag, Results(7), _linReg.DoubleFlag, _reportState, "", 0)
                     'End case 4
 
                 Case 5
@@ -289,10 +289,10 @@ Partial Friend NotInheritable Class RegressionReport7
                     If PassCount = 0 Then Call RegressionReport3.WriteSection(1, _displayMode, _linReg, _rulers, _reportState, _sectionTitles)
                     PassCount = PassCount + 1
                     Results(1) = _linReg.RowUsed(_rowIndex)
-                    Results(2) = ListSamples.FormatNumberValue(_currentRow.RStudent, _linReg.FmtStd)
-                    Results(3) = ListSamples.FormatNumberValue(_currentRow.Dffits, _linReg.FmtStd)
-                    Results(4) = ListSamples.FormatNumberValue(_currentRow.CooksD, _linReg.FmtStd)
-                    Results(5) = ListSamples.FormatNumberValue(_currentRow.CovRatio, _linReg.FmtStd)
+                    Results(2) = ListSamples.FormatNumberValue(_currentRow.RStudent, _linReg.FormatStandardDeviation)
+                    Results(3) = ListSamples.FormatNumberValue(_currentRow.Dffits, _linReg.FormatStandardDeviation)
+                    Results(4) = ListSamples.FormatNumberValue(_currentRow.CooksD, _linReg.FormatStandardDeviation)
+                    Results(5) = ListSamples.FormatNumberValue(_currentRow.CovRatio, _linReg.FormatStandardDeviation)
                     If _currentRow.RStudent <> -1.7E+308 Then
                         If System.Math.Abs(_currentRow.RStudent) > 2.0# Then Results(2) = StringTable.ReadString(975553) & Results(2)
                     End If
@@ -300,10 +300,10 @@ Partial Friend NotInheritable Class RegressionReport7
                         ' For N below 30 a DFFITS value is marked above 1. From N = 30 on, the
                         ' limit is 2 / Sqrt(1 / N), for example 20 at N = 100. DFBETAS use the
                         ' same rule below and in mode 7.
-                        If _linReg.N < 30.0# Then
+                        If _linReg.SampleCount < 30.0# Then
                             If System.Math.Abs(_currentRow.Dffits) > 1.0# Then Results(3) = StringTable.ReadString(975553) & Results(3)
                         Else
-                            If System.Math.Abs(_currentRow.Dffits) > 2.0# / Math.Sqrt(1.0# / _linReg.N) Then Results(3) = StringTable.ReadString(975553) & Results(3)
+                            If System.Math.Abs(_currentRow.Dffits) > 2.0# / Math.Sqrt(1.0# / _linReg.SampleCount) Then Results(3) = StringTable.ReadString(975553) & Results(3)
                         End If
                     End If
                     If _currentRow.CooksD <> -1.7E+308 Then
@@ -316,38 +316,38 @@ Partial Friend NotInheritable Class RegressionReport7
                     If _currentRow.CovRatio <> -1.7E+308 Then
                         ' The CovRatio limit is 1 + (3 / N) * (2 - NoInt). With an intercept and N
                         ' = 60 it is 1 + 0.05 * 2 = 1.1, and with NoInt = 1 it is 1.05.
-                        If System.Math.Abs(_currentRow.CovRatio) > 1.0# + 3.0# / _linReg.N * (1 + (1.0# - _linReg.NoInt)) Then Results(5) = StringTable.ReadString(975553) & Results(5)
+                        If System.Math.Abs(_currentRow.CovRatio) > 1.0# + 3.0# / _linReg.SampleCount * (1 + (1.0# - _linReg.NoIntercept)) Then Results(5) = StringTable.ReadString(975553) & Results(5)
                     End If
                     ' With an intercept, DFBETAS(0) and DFBETAS(1) fill columns 6 and 7. Without
                     ' one, only DFBETAS(1) is listed, in column 6, and column 7 stays empty.
-                    If _linReg.NoInt = 0 Then
-                        Results(6) = ListSamples.FormatNumberValue(_currentRow.DFBetas(0), _linReg.FmtStd)
-                        Results(7) = ListSamples.FormatNumberValue(_currentRow.DFBetas(1), _linReg.FmtStd)
+                    If _linReg.NoIntercept = 0 Then
+                        Results(6) = ListSamples.FormatNumberValue(_currentRow.DFBetas(0), _linReg.FormatStandardDeviation)
+                        Results(7) = ListSamples.FormatNumberValue(_currentRow.DFBetas(1), _linReg.FormatStandardDeviation)
                         If _currentRow.DFBetas(0) <> -1.7E+308 Then
-                            If _linReg.N < 30.0# Then
+                            If _linReg.SampleCount < 30.0# Then
                                 If System.Math.Abs(_currentRow.DFBetas(0)) > 1.0# Then Results(6) = StringTable.ReadString(975553) & Results(6)
                             Else
-                                If System.Math.Abs(_currentRow.DFBetas(0)) > 2.0# / Math.Sqrt(1.0# / _linReg.N) Then Results(6) = StringTable.ReadString(975553) & Results(6)
+                                If System.Math.Abs(_currentRow.DFBetas(0)) > 2.0# / Math.Sqrt(1.0# / _linReg.SampleCount) Then Results(6) = StringTable.ReadString(975553) & Results(6)
                             End If
                         End If
                         If _currentRow.DFBetas(1) <> -1.7E+308 Then
-                            If _linReg.N < 30.0# Then
+                            If _linReg.SampleCount < 30.0# Then
                                 If System.Math.Abs(_currentRow.DFBetas(1)) > 1.0# Then Results(7) = StringTable.ReadString(975553) & Results(7)
                             Else
-                                If System.Math.Abs(_currentRow.DFBetas(1)) > 2.0# / Math.Sqrt(1.0# / _linReg.N) Then Results(7) = StringTable.ReadString(975553) & Results(7)
+                                If System.Math.Abs(_currentRow.DFBetas(1)) > 2.0# / Math.Sqrt(1.0# / _linReg.SampleCount) Then Results(7) = StringTable.ReadString(975553) & Results(7)
                             End If
                         End If
                     Else
-                        Results(6) = ListSamples.FormatNumberValue(_currentRow.DFBetas(1), _linReg.FmtStd)
+                        Results(6) = ListSamples.FormatNumberValue(_currentRow.DFBetas(1), _linReg.FormatStandardDeviation)
                         If _currentRow.DFBetas(1) <> -1.7E+308 Then
-                            If _linReg.N < 30.0# Then
+                            If _linReg.SampleCount < 30.0# Then
                                 If System.Math.Abs(_currentRow.DFBetas(1)) > 1.0# Then Results(6) = StringTable.ReadString(975553) & Results(6)
                             Else
-                                If System.Math.Abs(_currentRow.DFBetas(1)) > 2.0# / Math.Sqrt(1.0# / _linReg.N) Then Results(6) = StringTable.ReadString(975553) & Results(6)
+                                If System.Math.Abs(_currentRow.DFBetas(1)) > 2.0# / Math.Sqrt(1.0# / _linReg.SampleCount) Then Results(6) = StringTable.ReadString(975553) & Results(6)
                             End If
                         End If
                     End If
-                    AutoReportModule.AppendValues(Results(1), _linReg.Dbl, Results(2), _linReg.Dbl, Results(3), _linReg.Dbl, Results(4), _linReg.Dbl, Results(5), _linReg.Dbl, Results(6), _linReg.Dbl, Results(7), _linReg.Dbl, _reportState, "", 0)
+                    AutoReportModule.AppendValues(Results(1), _linReg.DoubleFlag, Results(2), _linReg.DoubleFlag, Results(3), _linReg.DoubleFlag, Results(4), _linReg.DoubleFlag, Results(5), _linReg.DoubleFlag, Results(6), _linReg.DoubleFlag, Results(7), _linReg.DoubleFlag, _reportState, "", 0)
                     'End case 5
 
                 Case 6
@@ -357,7 +357,7 @@ Partial Friend NotInheritable Class RegressionReport7
                     If PassCount = 0 Then Call RegressionReport3.WriteSection(1, _displayMode, _linReg, _rulers, _reportState, _sectionTitles)
                     PassCount = PassCount + 1
                     Results(1) = _linReg.RowUsed(_rowIndex)
-                    Results(2) = ListSamples.FormatNumberValue(_currentRow._xValues, _linReg.FmtX)
+                    Results(2) = ListSamples.FormatNumberValue(_currentRow._xValues, _linReg.FormatX)
                     Results(3) = ListSamples.FormatNumberValue(_currentRow.Residual, _linReg.FmtRes)
 
                     ValAbs = Math.Abs(_currentRow.Residual)
@@ -366,13 +366,13 @@ Partial Friend NotInheritable Class RegressionReport7
                     ' value of the same size get the same gauge. The formatted number beside it
                     ' keeps the sign.
                     Results(4) = ListSamples.BuildBarGauge(ValAbs, _linReg.MaxResid, 15)
-                    Results(5) = ListSamples.FormatNumberValue(_currentRow.StdResidual, _linReg.FmtStd)
+                    Results(5) = ListSamples.FormatNumberValue(_currentRow.StdResidual, _linReg.FormatStandardDeviation)
 
                     ValAbs = Math.Abs(_currentRow.StdResidual)
 
                     Results(6) = ListSamples.BuildBarGauge(ValAbs, _linReg.MaxStdResid, 15)
 
-                    Results(7) = ListSamples.FormatNumberValue(_currentRow.RStudent, _linReg.FmtStd)
+                    Results(7) = ListSamples.FormatNumberValue(_currentRow.RStudent, _linReg.FormatStandardDeviation)
 
                     ValAbs = Math.Abs(_currentRow.RStudent)
 
@@ -383,7 +383,7 @@ Partial Friend NotInheritable Class RegressionReport7
                     End If
                     ' Modes 6 to 8 write eight values per row and pass 0 instead of Dbl for the
                     ' second and third values.
-                    AutoReportModule.AppendValues(Results(1), _linReg.Dbl, Results(2), 0, Results(3), 0, Results(4), _linReg.Dbl, Results(5), _linReg.Dbl, Results(6), _linReg.Dbl, Results(7), _linReg.Dbl, Results(8), _linReg.Dbl, _reportState, "", 0)
+                    AutoReportModule.AppendValues(Results(1), _linReg.DoubleFlag, Results(2), 0, Results(3), 0, Results(4), _linReg.DoubleFlag, Results(5), _linReg.DoubleFlag, Results(6), _linReg.DoubleFlag, Results(7), _linReg.DoubleFlag, Results(8), _linReg.DoubleFlag, _reportState, "", 0)
                     'End case 6
 
                 Case 7
@@ -393,31 +393,31 @@ Partial Friend NotInheritable Class RegressionReport7
                     If PassCount = 0 Then Call RegressionReport3.WriteSection(1, _displayMode, _linReg, _rulers, _reportState, _sectionTitles)
                     PassCount = PassCount + 1
                     Results(1) = _linReg.RowUsed(_rowIndex)
-                    Results(2) = ListSamples.FormatNumberValue(_currentRow._xValues, _linReg.FmtX)
-                    Results(3) = ListSamples.FormatNumberValue(_currentRow.Dffits, _linReg.FmtStd)
+                    Results(2) = ListSamples.FormatNumberValue(_currentRow._xValues, _linReg.FormatX)
+                    Results(3) = ListSamples.FormatNumberValue(_currentRow.Dffits, _linReg.FormatStandardDeviation)
 
                     ValAbs = Math.Abs(_currentRow.Dffits)
 
                     Results(4) = ListSamples.BuildBarGauge(ValAbs, _linReg.MaxDffits, 15)
 
-                    Results(5) = ListSamples.FormatNumberValue(_currentRow.CooksD, _linReg.FmtStd)
+                    Results(5) = ListSamples.FormatNumberValue(_currentRow.CooksD, _linReg.FormatStandardDeviation)
 
                     ValAbs = Math.Abs(_currentRow.CooksD)
 
                     Results(6) = ListSamples.BuildBarGauge(ValAbs, _linReg.MaxCooksD, 15)
 
                     ' Mode 7 lists DFBETAS(1) whatever the value of NoInt.
-                    Results(7) = ListSamples.FormatNumberValue(_currentRow.DFBetas(1), _linReg.FmtStd)
+                    Results(7) = ListSamples.FormatNumberValue(_currentRow.DFBetas(1), _linReg.FormatStandardDeviation)
 
                     ValAbs = Math.Abs(_currentRow.DFBetas(1))
 
                     Results(8) = ListSamples.BuildBarGauge(ValAbs, _linReg.MaxDFBeta, 15)
 
                     If _currentRow.Dffits <> -1.7E+308 Then
-                        If _linReg.N < 30.0# Then
+                        If _linReg.SampleCount < 30.0# Then
                             If System.Math.Abs(_currentRow.Dffits) > 1.0# Then Results(3) = StringTable.ReadString(975553) & Results(3)
                         Else
-                            If System.Math.Abs(_currentRow.Dffits) > 2.0# / Math.Sqrt(1.0# / _linReg.N) Then Results(3) = StringTable.ReadString(975553) & Results(3)
+                            If System.Math.Abs(_currentRow.Dffits) > 2.0# / Math.Sqrt(1.0# / _linReg.SampleCount) Then Results(3) = StringTable.ReadString(975553) & Results(3)
                         End If
                     End If
                     If _currentRow.CooksD <> -1.7E+308 Then
@@ -425,13 +425,13 @@ Partial Friend NotInheritable Class RegressionReport7
                         If System.Math.Abs(_currentRow.CooksD) > 1.0# Then Results(5) = StringTable.ReadString(195739) & Results(5)
                     End If
                     If _currentRow.DFBetas(1) <> -1.7E+308 Then
-                        If _linReg.N < 30.0# Then
+                        If _linReg.SampleCount < 30.0# Then
                             If System.Math.Abs(_currentRow.DFBetas(1)) > 1.0# Then Results(7) = StringTable.ReadString(975553) & Results(7)
                         Else
-                            If System.Math.Abs(_currentRow.DFBetas(1)) > 2.0# / Math.Sqrt(1.0# / _linReg.N) Then Results(7) = StringTable.ReadString(975553) & Results(7)
+                            If System.Math.Abs(_currentRow.DFBetas(1)) > 2.0# / Math.Sqrt(1.0# / _linReg.SampleCount) Then Results(7) = StringTable.ReadString(975553) & Results(7)
                         End If
                     End If
-                    AutoReportModule.AppendValues(Results(1), _linReg.Dbl, Results(2), 0, Results(3), 0, Results(4), _linReg.Dbl, Results(5), _linReg.Dbl, Results(6), _linReg.Dbl, Results(7), _linReg.Dbl, Results(8), _linReg.Dbl, _reportState, "", 0)
+                    AutoReportModule.AppendValues(Results(1), _linReg.DoubleFlag, Results(2), 0, Results(3), 0, Results(4), _linReg.DoubleFlag, Results(5), _linReg.DoubleFlag, Results(6), _linReg.DoubleFlag, Results(7), _linReg.DoubleFlag, Results(8), _linReg.DoubleFlag, _reportState, "", 0)
                     'End case 7
 
                 Case 8
@@ -441,18 +441,18 @@ Partial Friend NotInheritable Class RegressionReport7
                     If PassCount = 0 Then Call RegressionReport3.WriteSection(1, _displayMode, _linReg, _rulers, _reportState, _sectionTitles)
                     PassCount = PassCount + 1
                     Results(1) = _linReg.RowUsed(_rowIndex)
-                    Results(2) = ListSamples.FormatNumberValue(_currentRow._xValues, _linReg.FmtX)
-                    Results(3) = ListSamples.FormatNumberValue(_currentRow.RStudent, _linReg.FmtStd)
+                    Results(2) = ListSamples.FormatNumberValue(_currentRow._xValues, _linReg.FormatX)
+                    Results(3) = ListSamples.FormatNumberValue(_currentRow.RStudent, _linReg.FormatStandardDeviation)
 
                     ValAbs = Math.Abs(_currentRow.RStudent)
 
                     Results(4) = ListSamples.BuildBarGauge(ValAbs, _linReg.MaxRstudent, 15)
-                    Results(5) = ListSamples.FormatNumberValue(_currentRow.CooksD, _linReg.FmtStd)
+                    Results(5) = ListSamples.FormatNumberValue(_currentRow.CooksD, _linReg.FormatStandardDeviation)
 
                     ValAbs = Math.Abs(_currentRow.CooksD)
 
                     Results(6) = ListSamples.BuildBarGauge(ValAbs, _linReg.MaxCooksD, 15)
-                    Results(7) = ListSamples.FormatNumberValue(_currentRow._pendingValue, _linReg.FmtStd)
+                    Results(7) = ListSamples.FormatNumberValue(_currentRow._pendingValue, _linReg.FormatStandardDeviation)
 
                     ValAbs = Math.Abs(_currentRow._pendingValue)
 
@@ -465,7 +465,7 @@ Partial Friend NotInheritable Class RegressionReport7
                         If System.Math.Abs(_currentRow.RStudent) > 2.0# Then Results(3) = StringTable.ReadString(975553) & Results(3)
                     End If
 
-                    AutoReportModule.AppendValues(Results(1), _linReg.Dbl, Results(2), 0, Results(3), 0, Results(4), _linReg.Dbl, Results(5), _linReg.Dbl, Results(6), _linReg.Dbl, Results(7), _linReg.Dbl, Results(8), _linReg.Dbl, _reportState, "", 0)
+                    AutoReportModule.AppendValues(Results(1), _linReg.DoubleFlag, Results(2), 0, Results(3), 0, Results(4), _linReg.DoubleFlag, Results(5), _linReg.DoubleFlag, Results(6), _linReg.DoubleFlag, Results(7), _linReg.DoubleFlag, Results(8), _linReg.DoubleFlag, _reportState, "", 0)
                 Case 9
                     '               HALF NORMAL PLOT OF RESIDUALS
                     '
@@ -473,9 +473,9 @@ Partial Friend NotInheritable Class RegressionReport7
                     If PassCount = 0 Then Call RegressionReport3.WriteSection(1, _displayMode, _linReg, _rulers, _reportState, _sectionTitles)
                     PassCount = PassCount + 1
                     Results(1) = _linReg.RowUsed(_rowIndex)
-                    Results(2) = ListSamples.FormatNumberValue(_currentRow.ResponseMatrix, _linReg.FmtY)
-                    Results(3) = ListSamples.FormatNumberValue(_currentRow._xValues, _linReg.FmtX)
-                    Results(4) = ListSamples.FormatNumberValue(_currentRow.ExpectedValue, _linReg.FmtX)
+                    Results(2) = ListSamples.FormatNumberValue(_currentRow.ResponseMatrix, _linReg.FormatY)
+                    Results(3) = ListSamples.FormatNumberValue(_currentRow._xValues, _linReg.FormatX)
+                    Results(4) = ListSamples.FormatNumberValue(_currentRow.ExpectedValue, _linReg.FormatX)
                     If _currentRow._xValues <> -1.7E+308 And _currentRow.ExpectedValue <> -1.7E+308 Then
                         ' In mode 9 the StdError field is overwritten with X minus the expected
                         ' value before it is printed, for example 1.2 - 0.9 = 0.3. If either
@@ -485,10 +485,10 @@ Partial Friend NotInheritable Class RegressionReport7
                     Else
                         _currentRow.HalfNormalLimits.StdError = -1.7E+308
                     End If
-                    Results(5) = ListSamples.FormatNumberValue(_currentRow.HalfNormalLimits.StdError, _linReg.FmtX)
-                    Results(6) = ListSamples.FormatNumberValue(_currentRow.HalfNormalLimits.Lower, _linReg.FmtX)
-                    Results(7) = ListSamples.FormatNumberValue(_currentRow.HalfNormalLimits.Upper, _linReg.FmtX)
-                    AutoReportModule.AppendValues(Results(1), _linReg.Dbl, Results(2), _linReg.Dbl, Results(3), _linReg.Dbl, Results(4), _linReg.Dbl, Results(5), _linReg.Dbl, Results(6), _linReg.Dbl, Results(7), _linReg.Dbl, _reportState, "", 0)
+                    Results(5) = ListSamples.FormatNumberValue(_currentRow.HalfNormalLimits.StdError, _linReg.FormatX)
+                    Results(6) = ListSamples.FormatNumberValue(_currentRow.HalfNormalLimits.Lower, _linReg.FormatX)
+                    Results(7) = ListSamples.FormatNumberValue(_currentRow.HalfNormalLimits.Upper, _linReg.FormatX)
+                    AutoReportModule.AppendValues(Results(1), _linReg.DoubleFlag, Results(2), _linReg.DoubleFlag, Results(3), _linReg.DoubleFlag, Results(4), _linReg.DoubleFlag, Results(5), _linReg.DoubleFlag, Results(6), _linReg.DoubleFlag, Results(7), _linReg.DoubleFlag, _reportState, "", 0)
                     'End case 9
 
                 Case 10
@@ -498,9 +498,9 @@ Partial Friend NotInheritable Class RegressionReport7
                     If PassCount = 0 Then Call RegressionReport3.WriteSection(1, _displayMode, _linReg, _rulers, _reportState, _sectionTitles)
                     PassCount = PassCount + 1
                     Results(1) = _linReg.RowUsed(_rowIndex)
-                    Results(2) = ListSamples.FormatNumberValue(_currentRow.ResponseMatrix, _linReg.FmtY)
-                    Results(3) = ListSamples.FormatNumberValue(_currentRow._xValues, _linReg.FmtX)
-                    Results(4) = ListSamples.FormatNumberValue(_currentRow.ExpectedValue, _linReg.FmtX)
+                    Results(2) = ListSamples.FormatNumberValue(_currentRow.ResponseMatrix, _linReg.FormatY)
+                    Results(3) = ListSamples.FormatNumberValue(_currentRow._xValues, _linReg.FormatX)
+                    Results(4) = ListSamples.FormatNumberValue(_currentRow.ExpectedValue, _linReg.FormatX)
                     If _currentRow._xValues <> -1.7E+308 And _currentRow.ExpectedValue <> -1.7E+308 Then
                         ' Mode 10 overwrites the StdError field the same way, keeping the sentinel
                         ' when either operand is missing.
@@ -508,10 +508,10 @@ Partial Friend NotInheritable Class RegressionReport7
                     Else
                         _currentRow.PredictedLimits.StdError = -1.7E+308
                     End If
-                    Results(5) = ListSamples.FormatNumberValue(_currentRow.PredictedLimits.StdError, _linReg.FmtX)
-                    Results(6) = ListSamples.FormatNumberValue(_currentRow.PredictedLimits.Lower, _linReg.FmtX)
-                    Results(7) = ListSamples.FormatNumberValue(_currentRow.PredictedLimits.Upper, _linReg.FmtX)
-                    AutoReportModule.AppendValues(Results(1), _linReg.Dbl, Results(2), _linReg.Dbl, Results(3), _linReg.Dbl, Results(4), _linReg.Dbl, Results(5), _linReg.Dbl, Results(6), _linReg.Dbl, Results(7), _linReg.Dbl, _reportState, "", 0)
+                    Results(5) = ListSamples.FormatNumberValue(_currentRow.PredictedLimits.StdError, _linReg.FormatX)
+                    Results(6) = ListSamples.FormatNumberValue(_currentRow.PredictedLimits.Lower, _linReg.FormatX)
+                    Results(7) = ListSamples.FormatNumberValue(_currentRow.PredictedLimits.Upper, _linReg.FormatX)
+                    AutoReportModule.AppendValues(Results(1), _linReg.DoubleFlag, Results(2), _linReg.DoubleFlag, Results(3), _linReg.DoubleFlag, Results(4), _linReg.DoubleFlag, Results(5), _linReg.DoubleFlag, Results(6), _linReg.DoubleFlag, Results(7), _linReg.DoubleFlag, _reportState, "", 0)
                     'End case 10
 
                 Case 11
@@ -521,13 +521,13 @@ Partial Friend NotInheritable Class RegressionReport7
                     If PassCount = 0 Then Call RegressionReport3.WriteSection(1, _displayMode, _linReg, _rulers, _reportState, _sectionTitles)
                     PassCount = PassCount + 1
                     Results(1) = _linReg.RowUsed(_rowIndex)
-                    Results(2) = ListSamples.FormatNumberValue(_currentRow._xValues, _linReg.FmtX)
-                    Results(3) = ListSamples.FormatNumberValue(_currentRow.ResponseMatrix, _linReg.FmtY)
-                    Results(4) = ListSamples.FormatNumberValue(_currentRow._cacheObject, _linReg.FmtY)
-                    Results(5) = ListSamples.FormatNumberValue(_currentRow.StudentLimits.StdError, _linReg.FmtSE)
-                    Results(6) = ListSamples.FormatNumberValue(_currentRow.StudentLimits.Lower, _linReg.FmtY)
-                    Results(7) = ListSamples.FormatNumberValue(_currentRow.StudentLimits.Upper, _linReg.FmtY)
-                    AutoReportModule.AppendValues(Results(1), _linReg.Dbl, Results(2), _linReg.Dbl, Results(3), _linReg.Dbl, Results(4), _linReg.Dbl, Results(5), _linReg.Dbl, Results(6), _linReg.Dbl, Results(7), _linReg.Dbl, _reportState, "", 0)
+                    Results(2) = ListSamples.FormatNumberValue(_currentRow._xValues, _linReg.FormatX)
+                    Results(3) = ListSamples.FormatNumberValue(_currentRow.ResponseMatrix, _linReg.FormatY)
+                    Results(4) = ListSamples.FormatNumberValue(_currentRow._cacheObject, _linReg.FormatY)
+                    Results(5) = ListSamples.FormatNumberValue(_currentRow.StudentLimits.StdError, _linReg.FormatStandardError)
+                    Results(6) = ListSamples.FormatNumberValue(_currentRow.StudentLimits.Lower, _linReg.FormatY)
+                    Results(7) = ListSamples.FormatNumberValue(_currentRow.StudentLimits.Upper, _linReg.FormatY)
+                    AutoReportModule.AppendValues(Results(1), _linReg.DoubleFlag, Results(2), _linReg.DoubleFlag, Results(3), _linReg.DoubleFlag, Results(4), _linReg.DoubleFlag, Results(5), _linReg.DoubleFlag, Results(6), _linReg.DoubleFlag, Results(7), _linReg.DoubleFlag, _reportState, "", 0)
                     'End case 11
 
                 Case 12
@@ -537,9 +537,9 @@ Partial Friend NotInheritable Class RegressionReport7
                     If PassCount = 0 Then Call RegressionReport3.WriteSection(1, _displayMode, _linReg, _rulers, _reportState, _sectionTitles)
                     PassCount = PassCount + 1
                     Results(1) = _linReg.RowUsed(_rowIndex)
-                    Results(2) = ListSamples.FormatNumberValue(_currentRow._xValues, _linReg.FmtX)
-                    Results(3) = ListSamples.FormatNumberValue(_currentRow.ResponseMatrix, _linReg.FmtY)
-                    Results(4) = ListSamples.FormatNumberValue(_currentRow._cacheObject, _linReg.FmtY)
+                    Results(2) = ListSamples.FormatNumberValue(_currentRow._xValues, _linReg.FormatX)
+                    Results(3) = ListSamples.FormatNumberValue(_currentRow.ResponseMatrix, _linReg.FormatY)
+                    Results(4) = ListSamples.FormatNumberValue(_currentRow._cacheObject, _linReg.FormatY)
                     Results(5) = ListSamples.FormatNumberValue(_currentRow.Residual, _linReg.FmtRes)
                     ' Optional columns are filled in order: item variance when WP > 0, then
                     ' frequency when FP > 0. With only FP > 0 the frequency lands in column 6, and
@@ -547,7 +547,7 @@ Partial Friend NotInheritable Class RegressionReport7
                     Index = 5
                     If _linReg.WP > 0 Then Index = Index + 1 : Results(Index) = ListSamples.FormatNumberValue(_currentRow.ItemVariances, _linReg.FmtRes)
                     If _linReg.FP > 0 Then Index = Index + 1 : Results(Index) = ListSamples.FormatNumberValue(_currentRow.Frequency, _linReg.FmtRes)
-                    AutoReportModule.AppendValues(Results(1), _linReg.Dbl, Results(2), _linReg.Dbl, Results(3), _linReg.Dbl, Results(4), _linReg.Dbl, Results(5), _linReg.Dbl, Results(6), _linReg.Dbl, Results(7), _linReg.Dbl, _reportState, "", 0)
+                    AutoReportModule.AppendValues(Results(1), _linReg.DoubleFlag, Results(2), _linReg.DoubleFlag, Results(3), _linReg.DoubleFlag, Results(4), _linReg.DoubleFlag, Results(5), _linReg.DoubleFlag, Results(6), _linReg.DoubleFlag, Results(7), _linReg.DoubleFlag, _reportState, "", 0)
                     'End case 12
 
                 Case 13
@@ -558,15 +558,15 @@ Partial Friend NotInheritable Class RegressionReport7
                     PassCount = PassCount + 1
                     '               READ IN NEXT YHAT VALUE
                     '
-                    Results(1) = ListSamples.FormatNumberValue(_currentRow._xValues, _linReg.FmtX)
+                    Results(1) = ListSamples.FormatNumberValue(_currentRow._xValues, _linReg.FormatX)
                     ' Modes 13 and 14 have no row-number column. X comes first, and five values
                     ' are written per grid point.
-                    Results(2) = ListSamples.FormatNumberValue(_currentRow._cacheObject, _linReg.FmtY)
-                    Results(3) = ListSamples.FormatNumberValue(_currentRow.MeanLimits.StdError, _linReg.FmtSE)
-                    Results(4) = ListSamples.FormatNumberValue(_currentRow.MeanLimits.Lower, _linReg.FmtY)
-                    Results(5) = ListSamples.FormatNumberValue(_currentRow.MeanLimits.Upper, _linReg.FmtY)
+                    Results(2) = ListSamples.FormatNumberValue(_currentRow._cacheObject, _linReg.FormatY)
+                    Results(3) = ListSamples.FormatNumberValue(_currentRow.MeanLimits.StdError, _linReg.FormatStandardError)
+                    Results(4) = ListSamples.FormatNumberValue(_currentRow.MeanLimits.Lower, _linReg.FormatY)
+                    Results(5) = ListSamples.FormatNumberValue(_currentRow.MeanLimits.Upper, _linReg.FormatY)
 
-                    AutoReportModule.AppendValues(Results(1), _linReg.Dbl, Results(2), _linReg.Dbl, Results(3), _linReg.Dbl, Results(4), _linReg.Dbl, Results(5), _linReg.Dbl, _reportState, "", 0)
+                    AutoReportModule.AppendValues(Results(1), _linReg.DoubleFlag, Results(2), _linReg.DoubleFlag, Results(3), _linReg.DoubleFlag, Results(4), _linReg.DoubleFlag, Results(5), _linReg.DoubleFlag, _reportState, "", 0)
                     'End case 13
 
                 Case 14
@@ -578,12 +578,12 @@ Partial Friend NotInheritable Class RegressionReport7
                     If Not (_linReg.AllRows = 1 Or _currentRow.ResponseMatrix = -1.7E+308) Then Continue For
                     If PassCount = 0 Then Call RegressionReport3.WriteSection(1, _displayMode, _linReg, _rulers, _reportState, _sectionTitles)
                     PassCount = PassCount + 1
-                    Results(1) = ListSamples.FormatNumberValue(_currentRow._xValues, _linReg.FmtX)
-                    Results(2) = ListSamples.FormatNumberValue(_currentRow._cacheObject, _linReg.FmtY)
-                    Results(3) = ListSamples.FormatNumberValue(_currentRow.IndividualLimits.StdError, _linReg.FmtSE)
-                    Results(4) = ListSamples.FormatNumberValue(_currentRow.IndividualLimits.Lower, _linReg.FmtY)
-                    Results(5) = ListSamples.FormatNumberValue(_currentRow.IndividualLimits.Upper, _linReg.FmtY)
-                    AutoReportModule.AppendValues(Results(1), _linReg.Dbl, Results(2), _linReg.Dbl, Results(3), _linReg.Dbl, Results(4), _linReg.Dbl, Results(5), _linReg.Dbl, _reportState, "", 0)
+                    Results(1) = ListSamples.FormatNumberValue(_currentRow._xValues, _linReg.FormatX)
+                    Results(2) = ListSamples.FormatNumberValue(_currentRow._cacheObject, _linReg.FormatY)
+                    Results(3) = ListSamples.FormatNumberValue(_currentRow.IndividualLimits.StdError, _linReg.FormatStandardError)
+                    Results(4) = ListSamples.FormatNumberValue(_currentRow.IndividualLimits.Lower, _linReg.FormatY)
+                    Results(5) = ListSamples.FormatNumberValue(_currentRow.IndividualLimits.Upper, _linReg.FormatY)
+                    AutoReportModule.AppendValues(Results(1), _linReg.DoubleFlag, Results(2), _linReg.DoubleFlag, Results(3), _linReg.DoubleFlag, Results(4), _linReg.DoubleFlag, Results(5), _linReg.DoubleFlag, _reportState, "", 0)
 
 
             End Select
