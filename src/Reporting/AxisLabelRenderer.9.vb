@@ -89,8 +89,8 @@ Partial Friend Module AxisLabelRenderer
             ' turned on.
             PlotData.BackgroundFrame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 4, Color.Black)
             PlotData.BackgroundFrameAddEnds.SetActive(0)
-            PlotData.BackgroundFill.SetColor(Color.White)
-            PlotData.InteriorFill.SetColor(Color.White)
+            PlotData.BackgroundFill.Reset(Color.White)
+            PlotData.InteriorFill.Reset(Color.White)
             PlotData.BackgroundTransparency = 0
             PlotData.InteriorTransparency = 0
             PlotData.ShowBackgroundFill = 1
@@ -145,7 +145,7 @@ Partial Friend Module AxisLabelRenderer
             For entryIndex As Integer = 0 To Legend.NumEntryOrder
                 Legend.EntryOrder(entryIndex) = entryIndex
             Next
-            Legend.Fill.SetColor(Color.White)
+            Legend.Fill.Reset(Color.White)
             Legend.Frame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 1, Color.Black)
             Legend.FrameAddEnds.SetActive(0)
             Legend.Label.InitNormalText10(1, StringTable.ReadString(564978))
@@ -424,15 +424,15 @@ Partial Friend Module AxisLabelRenderer
             Axis(2).Ref = CType(Axis(3).Ref.Clone(), RefStructure)
             Axis(2).Ref.Active = 0
             Axis(2).Ref.Label.Active = 0
-            Axis(0).GridMajor.SetActive(0)
-            Axis(0).GridMinor.SetActive(0)
-            Axis(1).GridMajor.SetActive(0)
-            Axis(1).GridMinor.SetActive(0)
+            Axis(0).GridMajor.ApplyPreset(0)
+            Axis(0).GridMinor.ApplyPreset(0)
+            Axis(1).GridMajor.ApplyPreset(0)
+            Axis(1).GridMinor.ApplyPreset(0)
             ' Grid lines start on for Axis(2) and Axis(3) and off for Axis(0) and Axis(1).
-            Axis(2).GridMajor.SetActive(1)
-            Axis(2).GridMinor.SetActive(1)
-            Axis(3).GridMajor.SetActive(1)
-            Axis(3).GridMinor.SetActive(1)
+            Axis(2).GridMajor.ApplyPreset(1)
+            Axis(2).GridMinor.ApplyPreset(1)
+            Axis(3).GridMajor.ApplyPreset(1)
+            Axis(3).GridMinor.ApplyPreset(1)
             ' The horizontal border plots all get argument 1 and the vertical ones 0.
             BorderBoxHort.InitializeDefaults(1)
             BorderBoxVert.InitializeDefaults(0)

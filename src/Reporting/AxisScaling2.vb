@@ -23,11 +23,11 @@ Module AxisScaling2
 		D.TrunkVars = 0
 		D.LineDirection = 0
 
-		D.ClusterLineRows.Line.SetDefaults(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, 1,
+		D.ClusterLineRows.Line.Configure(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, 1,
 				  0, 0, 0, 1, System.Drawing.Color.Black)
 		D.ClusterLineRows.LineAddEnds.SetDefaults(0)
 
-		D.ClusterLineVars.Line.SetDefaults(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, 1,
+		D.ClusterLineVars.Line.Configure(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, 1,
 				 0, 0, 0, 1, System.Drawing.Color.Black)
 		D.ClusterLineVars.LineAddEnds.SetDefaults(0)
 
@@ -35,14 +35,14 @@ Module AxisScaling2
 
 		D.ClusterFillVars.SetDefaults(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.Multiple, Color.Yellow, 90)
 
-		D.NonClusterLineRows.SetDefaults(Enums._ObjectNumType.One, Enums._LineDirection.Vertical, 1, Color.Black)
+		D.NonClusterLineRows.Configure(Enums._ObjectNumType.One, Enums._LineDirection.Vertical, 1, Color.Black)
 		D.NonClusterLineAddEndsRows.SetDefaults(0)
 
-		D.NonClusterLineVars.SetDefaults(Enums._ObjectNumType.One, Enums._LineDirection.Vertical, 1, Color.Black)
+		D.NonClusterLineVars.Configure(Enums._ObjectNumType.One, Enums._LineDirection.Vertical, 1, Color.Black)
 		D.NonClusterLineAddEndsVars.SetDefaults(0)
 
-		D.NonClusterFillRows.SetDefaults(Color.Gray)
-		D.NonClusterFillVars.SetDefaults(Color.Gray)
+		D.NonClusterFillRows.Reset(Color.Gray)
+		D.NonClusterFillVars.Reset(Color.Gray)
 
 		D.NonClusterTransparencyRows = 90
 		D.NonClusterTransparencyVars = 90

@@ -621,7 +621,7 @@ Module BarChart3DBuilder
                 .Orientation = 0
                 .DataWidth = 500
                 .DataHeight = 500
-                .BackgroundFrame.Initialize(_ObjectNumType.One, _LineDirection.Diagonal, 4, Color.Black)
+                .BackgroundFrame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 4, Color.Black)
                 .BackgroundFrameAddEnds.SetActive(0)
                 .BackgroundFill.Reset(Color.White)
                 .InteriorFill.Reset(Color.White)
@@ -653,7 +653,7 @@ Module BarChart3DBuilder
             With Legend : .ActiveOnlyIfMultiGroups = 1 : .NumColumns = 0 : .EntryDirection = 0 : .NumEntryOrder = 2 : ReDim .EntryOrder(.NumEntryOrder)
                 For k = 0 To .NumEntryOrder : .EntryOrder(k) = k : Next
                 .Fill.Reset(Color.White)
-                .Frame.Initialize(_ObjectNumType.One, _LineDirection.Diagonal, 1, Color.Black)
+                .Frame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 1, Color.Black)
                 .FrameAddEnds.SetActive(0)
                 Dim legendTitle As String = CellClassifier.ChooseByFlag(NumFactors, StringTable.ReadString(564971), StringTable.ReadString(564978))
                 .Label.InitNormalText10(1, legendTitle)
@@ -708,48 +708,48 @@ Module BarChart3DBuilder
             If PlotType = BarChartRenderer.PlotKind.First Then UseCustomReferenceValue = _YesNo.Yes Else UseCustomReferenceValue = _YesNo.No
             If PlotType = BarChartRenderer.PlotKind.First Then ReferenceValueFrame.Active = 0 Else ReferenceValueFrame.Active = 0
             With ReferenceValueFrame : .Txt = StringTable.ReadString(5922)
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.Black)
                 .LineAddEnds.SetActive(1) : End With
             With ReferenceValueFill : .Reset(Color.Black) : End With
             ShowReferenceValueFill = _YesNo.No : ReferenceValueFillTransparency = 50
             With Axis(0) : .Active = 1
                 .CrossesAxis = StringTable.ReadString(564985)
-                .TickMajor.Initialize(1, 1, 3, 2, Color.Black)
-                .TickMinor.Initialize(0, 1, 2, 2, Color.Black)
+                .TickMajor.ConfigureDefault(1, 1, 3, 2, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 2, 2, Color.Black)
                 .Scale = 1 : .LogBaseId = 8 : .LogFormat = 0
-                .Line.InitLine(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 1 : End With
             With Axis(1) : .Active = 0
                 .CrossesAxis = StringTable.ReadString(565016)
-                .TickMajor.Initialize(0, 1, 3, 2, Color.Black)
-                .TickMinor.Initialize(0, 1, 2, 2, Color.Black)
+                .TickMajor.ConfigureDefault(0, 1, 3, 2, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 2, 2, Color.Black)
                 .Scale = 1 : .LogBaseId = 8 : .LogFormat = 0
-                .Line.InitLine(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 0 : End With
             With Axis(3) : .Active = 0
                 .CrossesAxis = StringTable.ReadString(565016)
-                .TickMajor.Initialize(0, 1, 3, 2, Color.Black)
-                .TickMinor.Initialize(0, 1, 2, 2, Color.Black)
+                .TickMajor.ConfigureDefault(0, 1, 3, 2, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 2, 2, Color.Black)
                 .Scale = 0 : .LogBaseId = 8 : .LogFormat = 0
-                .Line.InitLine(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 0 : End With
             With Axis(2) : .Active = 1
                 .CrossesAxis = StringTable.ReadString(564985)
-                .TickMajor.Initialize(1, 1, 3, 2, Color.Black)
-                .TickMinor.Initialize(0, 1, 2, 2, Color.Black)
+                .TickMajor.ConfigureDefault(1, 1, 3, 2, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 2, 2, Color.Black)
                 .Scale = 0 : .LogBaseId = 8 : .LogFormat = 0
-                .Line.InitLine(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 1 : End With
             With Axis(4) : .Active = 1
                 .CrossesAxis = StringTable.ReadString(565047)
-                .TickMajor.Initialize(1, 1, 3, 2, Color.Black)
-                .TickMinor.Initialize(0, 1, 2, 2, Color.Black)
+                .TickMajor.ConfigureDefault(1, 1, 3, 2, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 2, 2, Color.Black)
                 .Scale = 0 : .LogBaseId = 8 : .LogFormat = 0
-                .Line.InitLine(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 1 : End With
             Axis(0).Label.InitNormalText10(1, StringTable.ReadString(207165))
@@ -799,15 +799,15 @@ Module BarChart3DBuilder
                 .RefValue(0) = 0 : .RefLab(0) = ""
             End With
             Axis(4).Ref.Active = 1 : Axis(4).Ref.Label.Active = 1
-            Axis(0).GridMajor.Reset(0)
-            Axis(0).GridMinor.Reset(0) : Axis(1).GridMajor.Reset(0)
-            Axis(1).GridMinor.Reset(0)
-            Axis(3).GridMajor.Reset(1)
-            Axis(3).GridMinor.Reset(1)
-            Axis(2).GridMajor.Reset(1)
-            Axis(2).GridMinor.Reset(1)
-            Axis(4).GridMajor.Reset(1)
-            Axis(4).GridMinor.Reset(1)
+            Axis(0).GridMajor.ApplyPreset(0)
+            Axis(0).GridMinor.ApplyPreset(0) : Axis(1).GridMajor.ApplyPreset(0)
+            Axis(1).GridMinor.ApplyPreset(0)
+            Axis(3).GridMajor.ApplyPreset(1)
+            Axis(3).GridMinor.ApplyPreset(1)
+            Axis(2).GridMajor.ApplyPreset(1)
+            Axis(2).GridMinor.ApplyPreset(1)
+            Axis(4).GridMajor.ApplyPreset(1)
+            Axis(4).GridMinor.ApplyPreset(1)
             Axis(0).GridMajor.Active = 1 : Axis(2).GridMajor.Active = 1 : Axis(4).GridMajor.Active = 1
             With Wall(0) : .ResetDefaults(_YesNo.Yes, Color.White) : End With
             With Wall(1) : .ResetDefaults(_YesNo.No, Color.White) : End With

@@ -82,10 +82,10 @@ Partial Module BarChartRenderer
             PlotData.DataHeight = 500
             ' The background frame is fully styled, with width 4, but ShowBackgroundFrame is 0
             ' below, so it is not drawn until that flag is set.
-            PlotData.BackgroundFrame.Constructor(Enums._ObjectNumType.One, Enums._LineDirection.Diagonal, 4, System.Drawing.Color.Black)
+            PlotData.BackgroundFrame.Configure(Enums._ObjectNumType.One, Enums._LineDirection.Diagonal, 4, System.Drawing.Color.Black)
             PlotData.BackgroundFrameAddEnds.SetActive(0)
-            PlotData.BackgroundFill.Constructor(System.Drawing.Color.White)
-            PlotData.InteriorFill.Constructor(System.Drawing.Color.White)
+            PlotData.BackgroundFill.Reset(System.Drawing.Color.White)
+            PlotData.InteriorFill.Reset(System.Drawing.Color.White)
             PlotData.BackgroundTransparency = 0
             PlotData.InteriorTransparency = 0
             PlotData.ShowBackgroundFill = 1
@@ -131,8 +131,8 @@ Partial Module BarChartRenderer
             For J = 0 To Legend.NumEntryOrder
                 Legend.EntryOrder(J) = J
             Next J
-            Legend.Fill.Constructor(System.Drawing.Color.White)
-            Legend.Frame.Constructor(Enums._ObjectNumType.One, Enums._LineDirection.Diagonal, 1, System.Drawing.Color.Black)
+            Legend.Fill.Reset(System.Drawing.Color.White)
+            Legend.Frame.Configure(Enums._ObjectNumType.One, Enums._LineDirection.Diagonal, 1, System.Drawing.Color.Black)
             Legend.FrameAddEnds.SetActive(0)
             ' temps is reused here. Earlier it held a single space for the title, and now it takes
             ' the label chosen from NumFactors.
@@ -225,36 +225,36 @@ Partial Module BarChartRenderer
             Next J
             CumLine.Active = 0
             CumLine.Txt = "Horz"
-            CumLine.Line.Constructor(Enums._ObjectNumType.One, Enums._LineDirection.Horizontal, 1, System.Drawing.Color.DarkBlue)
+            CumLine.Line.Configure(Enums._ObjectNumType.One, Enums._LineDirection.Horizontal, 1, System.Drawing.Color.DarkBlue)
             CumLine.LineAddEnds.SetActive(1)
             BarExtendLine.Active = 0
             BarExtendLine.Txt = "Horz"
-            BarExtendLine.Line.Constructor(Enums._ObjectNumType.One, Enums._LineDirection.Horizontal, 1, System.Drawing.Color.DarkBlue)
+            BarExtendLine.Line.Configure(Enums._ObjectNumType.One, Enums._LineDirection.Horizontal, 1, System.Drawing.Color.DarkBlue)
             BarExtendLine.LineAddEnds.SetActive(1)
 
             With GridLine1(1)
                 .Active = 0
                 .Txt = ""
-                .Line.Constructor(Enums._ObjectNumType.One, Enums._LineDirection.Horizontal, 1, System.Drawing.Color.DarkBlue)
+                .Line.Configure(Enums._ObjectNumType.One, Enums._LineDirection.Horizontal, 1, System.Drawing.Color.DarkBlue)
                 .LineAddEnds.SetActive(1)
             End With
             With GridLine2(1)
                 .Active = 0
                 .Txt = ""
-                .Line.Constructor(Enums._ObjectNumType.One, Enums._LineDirection.Horizontal, 1, System.Drawing.Color.DarkBlue)
+                .Line.Configure(Enums._ObjectNumType.One, Enums._LineDirection.Horizontal, 1, System.Drawing.Color.DarkBlue)
                 .LineAddEnds.SetActive(1)
             End With
             With GridLine1(0)
                 .Active = 0
                 .Txt = ""
-                .Line.Constructor(Enums._ObjectNumType.One, Enums._LineDirection.Vertical, 1, System.Drawing.Color.DarkRed)
+                .Line.Configure(Enums._ObjectNumType.One, Enums._LineDirection.Vertical, 1, System.Drawing.Color.DarkRed)
                 .LineAddEnds.SetActive(1)
 
             End With
             With GridLine2(0)
                 .Active = 0
                 .Txt = ""
-                .Line.Constructor(Enums._ObjectNumType.One, Enums._LineDirection.Vertical, 1, System.Drawing.Color.DarkRed)
+                .Line.Configure(Enums._ObjectNumType.One, Enums._LineDirection.Vertical, 1, System.Drawing.Color.DarkRed)
                 .LineAddEnds.SetActive(1)
             End With
             ' All four extend slots, indexes 0 to 3, start at 0 with their active flag set to 1.
@@ -272,48 +272,48 @@ Partial Module BarChartRenderer
             With Axis(0)
                 .Active = 1
                 .CrossesAxis = ""
-                .TickMajor.Constructor(1, 1, 6, 0, System.Drawing.Color.Black)
-                .TickMinor.Constructor(0, 1, 3, 0, System.Drawing.Color.Black)
+                .TickMajor.ConfigureDefault(1, 1, 6, 0, System.Drawing.Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, System.Drawing.Color.Black)
                 .Scale = 1 'Log
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Constructor(Enums._ObjectNumType.One, Enums._LineDirection.Vertical, 1, System.Drawing.Color.Black)
+                .Line.Configure(Enums._ObjectNumType.One, Enums._LineDirection.Vertical, 1, System.Drawing.Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 1
             End With
             With Axis(1)
                 .Active = 0
                 .CrossesAxis = ""
-                .TickMajor.Constructor(0, 1, 6, 0, System.Drawing.Color.Black)
-                .TickMinor.Constructor(0, 1, 3, 0, System.Drawing.Color.Black)
+                .TickMajor.ConfigureDefault(0, 1, 6, 0, System.Drawing.Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, System.Drawing.Color.Black)
                 .Scale = 1 'Log
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Constructor(Enums._ObjectNumType.One, Enums._LineDirection.Vertical, 1, System.Drawing.Color.Black)
+                .Line.Configure(Enums._ObjectNumType.One, Enums._LineDirection.Vertical, 1, System.Drawing.Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 0
             End With
             With Axis(2)
                 .Active = 0
                 .CrossesAxis = ""
-                .TickMajor.Constructor(0, 1, 6, 0, System.Drawing.Color.Black)
-                .TickMinor.Constructor(0, 1, 3, 0, System.Drawing.Color.Black)
+                .TickMajor.ConfigureDefault(0, 1, 6, 0, System.Drawing.Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, System.Drawing.Color.Black)
                 .Scale = 0 'linear
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Constructor(Enums._ObjectNumType.One, Enums._LineDirection.Vertical, 1, System.Drawing.Color.Black)
+                .Line.Configure(Enums._ObjectNumType.One, Enums._LineDirection.Vertical, 1, System.Drawing.Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 0
             End With
             With Axis(3)
                 .Active = 1
                 .CrossesAxis = ""
-                .TickMajor.Constructor(1, 1, 6, 0, System.Drawing.Color.Black)
-                .TickMinor.Constructor(0, 1, 3, 0, System.Drawing.Color.Black)
+                .TickMajor.ConfigureDefault(1, 1, 6, 0, System.Drawing.Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, System.Drawing.Color.Black)
                 .Scale = 0 'linear
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Constructor(Enums._ObjectNumType.One, Enums._LineDirection.Vertical, 1, System.Drawing.Color.Black)
+                .Line.Configure(Enums._ObjectNumType.One, Enums._LineDirection.Vertical, 1, System.Drawing.Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 1
             End With
@@ -418,14 +418,14 @@ Partial Module BarChartRenderer
             End With
 
             ' Axes 0 and 1 get gridlines constructed with 0, and axes 2 and 3 with 1.
-            Axis(0).GridMajor.Constructor(0)
-            Axis(0).GridMinor.Constructor(0)
-            Axis(1).GridMajor.Constructor(0)
-            Axis(1).GridMinor.Constructor(0)
-            Axis(2).GridMajor.Constructor(1)
-            Axis(2).GridMinor.Constructor(1)
-            Axis(3).GridMajor.Constructor(1)
-            Axis(3).GridMinor.Constructor(1)
+            Axis(0).GridMajor.ApplyPreset(0)
+            Axis(0).GridMinor.ApplyPreset(0)
+            Axis(1).GridMajor.ApplyPreset(0)
+            Axis(1).GridMinor.ApplyPreset(0)
+            Axis(2).GridMajor.ApplyPreset(1)
+            Axis(2).GridMinor.ApplyPreset(1)
+            Axis(3).GridMajor.ApplyPreset(1)
+            Axis(3).GridMinor.ApplyPreset(1)
         End Sub
 
         ''' <summary>

@@ -170,11 +170,11 @@ Partial Module BarChartRenderer
             PlotData.DataWidth = 500
             PlotData.DataHeight = 500
 
-            PlotData.BackgroundFrame.Set_Defaults(_ObjectNumType.One, _LineDirection.Diagonal, 4, Drawing.Color.Black)
+            PlotData.BackgroundFrame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 4, Drawing.Color.Black)
             PlotData.BackgroundFrameAddEnds.SetActive(0)
 
-            PlotData.BackgroundFill.Set_Defaults(Drawing.Color.White)
-            PlotData.InteriorFill.Set_Defaults(Drawing.Color.White)
+            PlotData.BackgroundFill.Reset(Drawing.Color.White)
+            PlotData.InteriorFill.Reset(Drawing.Color.White)
 
             PlotData.BackgroundTransparency = 0
             PlotData.InteriorTransparency = 0
@@ -244,9 +244,9 @@ Partial Module BarChartRenderer
             For i = 0 To Legend.NumEntryOrder
                 Legend.EntryOrder(i) = i
             Next
-            Legend.Fill.Set_Defaults(Drawing.Color.White)
+            Legend.Fill.Reset(Drawing.Color.White)
 
-            Legend.Frame.Set_Defaults(_ObjectNumType.One, _LineDirection.Diagonal, 1, Drawing.Color.Black)
+            Legend.Frame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 1, Drawing.Color.Black)
             Legend.FrameAddEnds.SetActive(0)
 
             ' The legend label text is picked by NumFactors, from two string-table entries.
@@ -348,7 +348,7 @@ Partial Module BarChartRenderer
             End If
 
             BarExtendLine.Txt = StringTable.ReadString(5922)
-            BarExtendLine.Line.Set_Defaults(_ObjectNumType.One, _LineDirection.Horizontal, 1, Drawing.Color.Black)
+            BarExtendLine.Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Drawing.Color.Black)
             BarExtendLine.LineAddEnds.SetActive(1)
 
             If PlotType = PlotKind.First Or PlotType = PlotKind.Fourth Then
@@ -359,34 +359,34 @@ Partial Module BarChartRenderer
 
             CumLine.Active = 0
             CumLine.Txt = StringTable.ReadString(28406)
-            CumLine.Line.Set_Defaults(_ObjectNumType.One, _LineDirection.Horizontal, 1, Drawing.Color.DarkBlue)
+            CumLine.Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Drawing.Color.DarkBlue)
             CumLine.LineAddEnds.SetActive(1)
 
             With GridLine1(1)
                 .Active = 0
                 .Txt = ""
-                .Line.Set_Defaults(_ObjectNumType.One, _LineDirection.Horizontal, 1, Drawing.Color.DarkBlue)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Drawing.Color.DarkBlue)
                 .LineAddEnds.SetActive(1)
             End With
 
             With GridLine2(1)
                 .Active = 0
                 .Txt = ""
-                .Line.Set_Defaults(_ObjectNumType.One, _LineDirection.Horizontal, 1, Drawing.Color.DarkBlue)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Drawing.Color.DarkBlue)
                 .LineAddEnds.SetActive(1)
             End With
 
             With GridLine1(0)
                 .Active = 0
                 .Txt = ""
-                .Line.Set_Defaults(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.DarkRed)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.DarkRed)
                 .LineAddEnds.SetActive(1)
             End With
 
             With GridLine2(0)
                 .Active = 0
                 .Txt = ""
-                .Line.Set_Defaults(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.DarkRed)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.DarkRed)
                 .LineAddEnds.SetActive(1)
             End With
 
@@ -405,12 +405,12 @@ Partial Module BarChartRenderer
             With Axis(0)
                 .Active = 1
                 .CrossesAxis = ""
-                .TickMajor.Set_Defaults(1, 1, 6, 0, Drawing.Color.Black)
-                .TickMinor.Set_Defaults(0, 1, 3, 0, Drawing.Color.Black)
+                .TickMajor.ConfigureDefault(1, 1, 6, 0, Drawing.Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Drawing.Color.Black)
                 .Scale = 1
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Set_Defaults(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.Black)
                 .LineAddEnds.SetActive(1)
 
                 .Line.Active = 1
@@ -419,12 +419,12 @@ Partial Module BarChartRenderer
             With Axis(1)
                 .Active = 0
                 .CrossesAxis = ""
-                .TickMajor.Set_Defaults(0, 1, 6, 0, Drawing.Color.Black)
-                .TickMinor.Set_Defaults(0, 1, 3, 0, Drawing.Color.Black)
+                .TickMajor.ConfigureDefault(0, 1, 6, 0, Drawing.Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Drawing.Color.Black)
                 .Scale = 1
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Set_Defaults(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.Black)
                 .LineAddEnds.SetActive(1)
 
                 .Line.Active = 0
@@ -433,12 +433,12 @@ Partial Module BarChartRenderer
             With Axis(2)
                 .Active = 0
                 .CrossesAxis = ""
-                .TickMajor.Set_Defaults(0, 1, 6, 0, Drawing.Color.Black)
-                .TickMinor.Set_Defaults(0, 1, 3, 0, Drawing.Color.Black)
+                .TickMajor.ConfigureDefault(0, 1, 6, 0, Drawing.Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Drawing.Color.Black)
                 .Scale = 0
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Set_Defaults(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.Black)
                 .LineAddEnds.SetActive(1)
 
                 .Line.Active = 0
@@ -447,12 +447,12 @@ Partial Module BarChartRenderer
             With Axis(3)
                 .Active = 1
                 .CrossesAxis = ""
-                .TickMajor.Set_Defaults(1, 1, 6, 0, Drawing.Color.Black)
-                .TickMinor.Set_Defaults(0, 1, 3, 0, Drawing.Color.Black)
+                .TickMajor.ConfigureDefault(1, 1, 6, 0, Drawing.Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Drawing.Color.Black)
                 .Scale = 0
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Set_Defaults(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.Black)
                 .LineAddEnds.SetActive(1)
 
                 .Line.Active = 1
@@ -570,18 +570,18 @@ Partial Module BarChartRenderer
             Axis(2).Ref.Label.HortAlign(1) = 1
 
 
-            Axis(0).GridMajor.Set_Defaults(0)
-            Axis(0).GridMinor.Set_Defaults(0)
+            Axis(0).GridMajor.ApplyPreset(0)
+            Axis(0).GridMinor.ApplyPreset(0)
 
-            Axis(1).GridMajor.Set_Defaults(0)
-            Axis(1).GridMinor.Set_Defaults(0)
+            Axis(1).GridMajor.ApplyPreset(0)
+            Axis(1).GridMinor.ApplyPreset(0)
 
             ' Axes 2 and 3 get grid defaults with flag 1, and axes 0 and 1 with flag 0.
-            Axis(2).GridMajor.Set_Defaults(1)
-            Axis(2).GridMinor.Set_Defaults(1)
+            Axis(2).GridMajor.ApplyPreset(1)
+            Axis(2).GridMinor.ApplyPreset(1)
 
-            Axis(3).GridMajor.Set_Defaults(1)
-            Axis(3).GridMinor.Set_Defaults(1)
+            Axis(3).GridMajor.ApplyPreset(1)
+            Axis(3).GridMinor.ApplyPreset(1)
 
 
         End Sub

@@ -68,7 +68,7 @@ Partial Friend Module ChartPresets
                             theColor = Color.Purple
                     End Select
                     '
-                    .PlotLine.Line.Init(_ObjectNumType.One, _LineDirection.Diagonal, 1, theColor)
+                    .PlotLine.Line.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 1, theColor)
                     .PlotLine.LineAddEnds.SetActive(0)
                     '
                     .PlotLineShade.Active = _YesNo.No
@@ -125,10 +125,10 @@ Partial Friend Module ChartPresets
             PD.DataHeight = 500
             ' 1.5 × 500 gives a data area 750 wide.
             PD.DataWidth = CInt(1.5 * PD.DataHeight)
-            PD.BackgroundFrame.Init(_ObjectNumType.One, _LineDirection.Diagonal, 4, Color.Black)
+            PD.BackgroundFrame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 4, Color.Black)
             PD.BackgroundFrameAddEnds.SetActive(0)
-            PD.BackgroundFill.Init(Color.White)
-            PD.InteriorFill.Init(Color.White)
+            PD.BackgroundFill.Reset(Color.White)
+            PD.InteriorFill.Reset(Color.White)
             PD.BackgroundTransparency = 0
             PD.InteriorTransparency = 0
             PD.ShowBackgroundFill = 1
@@ -162,8 +162,8 @@ Partial Friend Module ChartPresets
             For I As Int32 = 0 To Legend.NumEntryOrder
                 Legend.EntryOrder(I) = I
             Next I
-            Legend.Fill.Init(Color.White)
-            Legend.Frame.Init(_ObjectNumType.One, _LineDirection.Diagonal, 1, Color.Black)
+            Legend.Fill.Reset(Color.White)
+            Legend.Frame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 1, Color.Black)
             Legend.FrameAddEnds.SetActive(0)
             Legend.Label.InitNormalText10(1, StringTable.ReadString(24508))
             Legend.Label.ApplyLayoutPreset(5)
@@ -273,25 +273,25 @@ Partial Friend Module ChartPresets
             With GridLine1(1)
                 .Active = 0
                 .Txt = ""
-                .Line.Init(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
                 .LineAddEnds.SetActive(1)
             End With
             With GridLine2(1)
                 .Active = 0
                 .Txt = ""
-                .Line.Init(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
                 .LineAddEnds.SetActive(1)
             End With
             With GridLine1(0)
                 .Active = 0
                 .Txt = ""
-                .Line.Init(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
                 .LineAddEnds.SetActive(1)
             End With
             With GridLine2(0)
                 .Active = 0
                 .Txt = ""
-                .Line.Init(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
                 .LineAddEnds.SetActive(1)
             End With
             ' GridLineStage(0) is the only grid line that starts active; GridLineStage(1) is left
@@ -299,7 +299,7 @@ Partial Friend Module ChartPresets
             With GridLineStage(0)
                 .Active = 1
                 .Txt = ""
-                .Line.Init(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
                 .LineAddEnds.SetActive(1)
             End With
             '
@@ -316,48 +316,48 @@ Partial Friend Module ChartPresets
             With Axis(0)
                 .Active = 1
                 .CrossesAxis = ""
-                .TickMajor.Init(1, 1, 6, 0, Color.Black)
-                .TickMinor.Init(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(1, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 1
                 .LogBaseId = _LogParameters.NaturalLogarithm
                 .LogFormat = _LogAxisNumberFormat.UsePowerTen
-                .Line.Init(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 1
             End With
             With Axis(1)
                 .Active = 1
                 .CrossesAxis = ""
-                .TickMajor.Init(0, 1, 6, 0, Color.Black)
-                .TickMinor.Init(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(0, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 1
                 .LogBaseId = _LogParameters.NaturalLogarithm
                 .LogFormat = _LogAxisNumberFormat.UsePowerTen
-                .Line.Init(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 0
             End With
             With Axis(2)
                 .Active = 1
                 .CrossesAxis = ""
-                .TickMajor.Init(0, 1, 6, 0, Color.Black)
-                .TickMinor.Init(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(0, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 1
                 .LogBaseId = _LogParameters.NaturalLogarithm
                 .LogFormat = _LogAxisNumberFormat.UsePowerTen
-                .Line.Init(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 0
             End With
             With Axis(3)
                 .Active = 1
                 .CrossesAxis = ""
-                .TickMajor.Init(1, 1, 6, 0, Color.Black)
-                .TickMinor.Init(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(1, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 1
                 .LogBaseId = _LogParameters.NaturalLogarithm
                 .LogFormat = _LogAxisNumberFormat.UsePowerTen
-                .Line.Init(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 1
             End With
@@ -435,14 +435,14 @@ Partial Friend Module ChartPresets
             Axis(2).Ref.Active = 0
             Axis(2).Ref.Label.Active = 0
             '
-            Axis(0).GridMajor.Init(0)
-            Axis(0).GridMinor.Init(0)
-            Axis(1).GridMajor.Init(0)
-            Axis(1).GridMinor.Init(0)
-            Axis(2).GridMajor.Init(1)
-            Axis(2).GridMinor.Init(1)
-            Axis(3).GridMajor.Init(1)
-            Axis(3).GridMinor.Init(1)
+            Axis(0).GridMajor.ApplyPreset(0)
+            Axis(0).GridMinor.ApplyPreset(0)
+            Axis(1).GridMajor.ApplyPreset(0)
+            Axis(1).GridMinor.ApplyPreset(0)
+            Axis(2).GridMajor.ApplyPreset(1)
+            Axis(2).GridMinor.ApplyPreset(1)
+            Axis(3).GridMajor.ApplyPreset(1)
+            Axis(3).GridMinor.ApplyPreset(1)
             ' Major grids are switched off after Init, so all four end inactive whatever value
             ' Init was given. The minor grids keep what Init set.
             Axis(0).GridMajor.Active = 0

@@ -24,7 +24,7 @@ Partial Module ContourRenderer
             GradientLegend.Location = 0
             GradientLegend.Width = 50
             GradientLegend.ShowFrame = 1
-            GradientLegend.Line.Init(_ObjectNumType.One, _LineDirection.Diagonal, 1, Color.Black)
+            GradientLegend.Line.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 1, Color.Black)
             GradientLegend.LineAddEnds.Active = 0
             GradientLegend.LineAddEnds.AddToStart = 0
             GradientLegend.LineAddEnds.AddToEnd = 0
@@ -76,10 +76,10 @@ Partial Module ContourRenderer
             ReDim Me.ExtraLineAddEnds(1000)
             PlotData.DataWidth = 500
             PlotData.DataHeight = 500
-            PlotData.BackgroundFrame.Init(_ObjectNumType.One, _LineDirection.Diagonal, 4, Color.Black)
+            PlotData.BackgroundFrame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 4, Color.Black)
             PlotData.BackgroundFrameAddEnds.SetActive(0)
-            PlotData.BackgroundFill.Init(Color.White)
-            PlotData.InteriorFill.Init(Color.White)
+            PlotData.BackgroundFill.Reset(Color.White)
+            PlotData.InteriorFill.Reset(Color.White)
             PlotData.BackgroundTransparency = 0
             PlotData.InteriorTransparency = 0
             PlotData.ShowBackgroundFill = 1
@@ -132,8 +132,8 @@ Partial Module ContourRenderer
             For i = 0 To Legend.NumEntryOrder
                 Legend.EntryOrder(i) = i
             Next i
-            Legend.Fill.Init(Color.White)
-            Legend.Frame.Init(_ObjectNumType.One, _LineDirection.Diagonal, 1, Color.Black)
+            Legend.Fill.Reset(Color.White)
+            Legend.Frame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 1, Color.Black)
             Legend.FrameAddEnds.SetActive(0)
             Legend.Label.InitNormalText10(1, StringTable.ReadString(565078))
             Legend.Label.ApplyLayoutPreset(5)
@@ -232,30 +232,30 @@ Partial Module ContourRenderer
             With Me.GridLine1(1)
                 .Active = 0
                 .Txt = ""
-                .Line.Init(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
                 .LineAddEnds.SetActive(1)
             End With
             With Me.GridLine2(1)
                 .Active = 0
                 .Txt = ""
-                .Line.Init(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
                 .LineAddEnds.SetActive(1)
             End With
             With Me.GridLine1(0)
                 .Active = 0
                 .Txt = ""
-                .Line.Init(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
                 .LineAddEnds.SetActive(1)
             End With
             With Me.GridLine2(0)
                 .Active = 0
                 .Txt = ""
-                .Line.Init(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
                 .LineAddEnds.SetActive(1)
             End With
 
             Me.ContourLines.Active = 1
-            Me.ContourLines.Line.Init(_ObjectNumType.Group, _ObjectFormatSource.Multiple, 2, 0, 0, 1, 1, Color.Black)
+            Me.ContourLines.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Multiple, 2, 0, 0, 1, 1, Color.Black)
             Me.ContourLines.LineAddEnds.SetActive(0)
 
             ' The Meta writes come after Meta.AllocateArrays near the top of this method, and
@@ -274,48 +274,48 @@ Partial Module ContourRenderer
             With Axis(0)
                 .Active = 1
                 .CrossesAxis = ""
-                .TickMajor.Init(1, 1, 6, 0, Color.Black)
-                .TickMinor.Init(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(1, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 1
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Init(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 1
             End With
 			With Axis(1)
                 .Active = 1
                 .CrossesAxis = ""
-                .TickMajor.Init(0, 1, 6, 0, Color.Black)
-                .TickMinor.Init(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(0, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 1
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Init(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 1
             End With
 			With Axis(2)
                 .Active = 1
                 .CrossesAxis = ""
-                .TickMajor.Init(0, 1, 6, 0, Color.Black)
-                .TickMinor.Init(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(0, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 1
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Init(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 1
             End With
 			With Axis(3)
                 .Active = 1
                 .CrossesAxis = ""
-                .TickMajor.Init(1, 1, 6, 0, Color.Black)
-                .TickMinor.Init(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(1, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 1
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Init(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 1
             End With
@@ -396,14 +396,14 @@ Partial Module ContourRenderer
             Axis(2).Ref = Axis(3).Ref.Clone
             Axis(2).Ref.Active = 0
             Axis(2).Ref.Label.Active = 0
-			Axis(0).GridMajor.Init(0)
-			Axis(0).GridMinor.Init(0)
-			Axis(1).GridMajor.Init(0)
-			Axis(1).GridMinor.Init(0)
-			Axis(2).GridMajor.Init(1) 'Left Vert
-			Axis(2).GridMinor.Init(1)
-			Axis(3).GridMajor.Init(1) 'Right Vert
-			Axis(3).GridMinor.Init(1)
+			Axis(0).GridMajor.ApplyPreset(0)
+			Axis(0).GridMinor.ApplyPreset(0)
+			Axis(1).GridMajor.ApplyPreset(0)
+			Axis(1).GridMinor.ApplyPreset(0)
+			Axis(2).GridMajor.ApplyPreset(1) 'Left Vert
+			Axis(2).GridMinor.ApplyPreset(1)
+			Axis(3).GridMajor.ApplyPreset(1) 'Right Vert
+			Axis(3).GridMinor.ApplyPreset(1)
 			' Active is written after Init, so major grid lines start hidden on all four axes
 			' whatever argument Init received.
 			Axis(0).GridMajor.Active = 0

@@ -518,14 +518,14 @@ Partial Module CurveModels
 
         plot.Axis(2).Ref.Active = 0
         plot.Axis(2).Ref.Label.Active = 0
-        plot.Axis(0).GridMajor.Configure(0)
-        plot.Axis(0).GridMinor.Configure(0)
-        plot.Axis(1).GridMajor.Configure(0)
-        plot.Axis(1).GridMinor.Configure(0)
-        plot.Axis(2).GridMajor.Configure(1)
-        plot.Axis(2).GridMinor.Configure(1)
-        plot.Axis(3).GridMajor.Configure(1)
-        plot.Axis(3).GridMinor.Configure(1)
+        plot.Axis(0).GridMajor.ApplyPreset(0)
+        plot.Axis(0).GridMinor.ApplyPreset(0)
+        plot.Axis(1).GridMajor.ApplyPreset(0)
+        plot.Axis(1).GridMinor.ApplyPreset(0)
+        plot.Axis(2).GridMajor.ApplyPreset(1)
+        plot.Axis(2).GridMinor.ApplyPreset(1)
+        plot.Axis(3).GridMajor.ApplyPreset(1)
+        plot.Axis(3).GridMinor.ApplyPreset(1)
 
         ' Every major grid is set inactive after Configure, so all stay off whatever Configure(1)
         ' sets. Minor grids keep whatever state Configure leaves them in.

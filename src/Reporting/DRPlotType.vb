@@ -757,16 +757,16 @@ Partial Module PlotTypes
 				.Ref.Label.Active = 0
 			End With
 
-			Axis(0).GridMajor.SetActive(0)
-			Axis(0).GridMinor.SetActive(0)
-			Axis(1).GridMajor.SetActive(0)
-			Axis(1).GridMinor.SetActive(0)
+			Axis(0).GridMajor.ApplyPreset(0)
+			Axis(0).GridMinor.ApplyPreset(0)
+			Axis(1).GridMajor.ApplyPreset(0)
+			Axis(1).GridMinor.ApplyPreset(0)
 
 			' Grids are switched on for Axis(2) and Axis(3) and off for Axis(0) and Axis(1).
-			Axis(2).GridMajor.SetActive(1)
-			Axis(2).GridMinor.SetActive(1)
-			Axis(3).GridMajor.SetActive(1)
-			Axis(3).GridMinor.SetActive(1)
+			Axis(2).GridMajor.ApplyPreset(1)
+			Axis(2).GridMinor.ApplyPreset(1)
+			Axis(3).GridMajor.ApplyPreset(1)
+			Axis(3).GridMinor.ApplyPreset(1)
 
 			SunFlower.Active = 0
 			SunFlower.NumXBins = 10

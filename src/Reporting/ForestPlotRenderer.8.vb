@@ -33,7 +33,7 @@ Partial Module ForestPlotRenderer
             With AverageSymbol
                 .ConfigureSymbol(-5, Drawing.Color.Yellow)
             End With
-            AverageLine.Initialize(_ObjectNumType.One, _LineDirection.Diagonal, 1, Drawing.Color.Black)
+            AverageLine.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 1, Drawing.Color.Black)
             AverageLineAddEnds.SetActive(0)
             ShowOrdered = 1
             ShowOrderByGroups = 1
@@ -146,7 +146,7 @@ Partial Module ForestPlotRenderer
                 .Orientation = 1
                 .DataWidth = 500
                 .DataHeight = 500
-                .BackgroundFrame.Initialize(_ObjectNumType.One, _LineDirection.Diagonal, 4, Drawing.Color.Black)
+                .BackgroundFrame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 4, Drawing.Color.Black)
                 .BackgroundFrameAddEnds.SetActive(0)
                 .BackgroundFill.Initialize(Drawing.Color.White)
                 .InteriorFill.Initialize(Drawing.Color.White)
@@ -206,7 +206,7 @@ Partial Module ForestPlotRenderer
                     .EntryOrder(i) = i
                 Next i
                 .Fill.Initialize(Drawing.Color.White)
-                .Frame.Initialize(_ObjectNumType.One, _LineDirection.Diagonal, 1, Drawing.Color.Black)
+                .Frame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 1, Drawing.Color.Black)
                 .FrameAddEnds.SetActive(0)
 
                 s = StringTable.ReadString(564978)
@@ -341,12 +341,12 @@ Partial Module ForestPlotRenderer
 
             ' The reference line is active by default and drawn horizontal with line ends enabled.
             ' CumLine uses the same style but starts inactive.
-            BarExtendLine.Line.Initialize(_ObjectNumType.One, _LineDirection.Horizontal, 1, Drawing.Color.DarkBlue)
+            BarExtendLine.Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Drawing.Color.DarkBlue)
             BarExtendLine.LineAddEnds.SetActive(1)
 
             CumLine.Active = 0
             CumLine.Txt = StringTable.ReadString(28406)
-            CumLine.Line.Initialize(_ObjectNumType.One, _LineDirection.Horizontal, 1, Drawing.Color.DarkBlue)
+            CumLine.Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Drawing.Color.DarkBlue)
             CumLine.LineAddEnds.SetActive(1)
 
             With GridLine1(1)
@@ -363,7 +363,7 @@ Partial Module ForestPlotRenderer
                     Case Else
                         .Txt = StringTable.ReadString(28406)
                 End Select
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Horizontal, 1, Drawing.Color.DarkBlue)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Drawing.Color.DarkBlue)
 
                 .LineAddEnds.SetActive(1)
             End With
@@ -371,21 +371,21 @@ Partial Module ForestPlotRenderer
             With GridLine2(1)
                 .Active = 0
                 .Txt = ""
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Horizontal, 1, Drawing.Color.DarkBlue)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Drawing.Color.DarkBlue)
                 .LineAddEnds.SetActive(1)
             End With
 
             With GridLine1(0)
                 .Active = 0
                 .Txt = ""
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.DarkRed)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.DarkRed)
                 .LineAddEnds.SetActive(1)
             End With
 
             With GridLine2(0)
                 .Active = 0
                 .Txt = ""
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.DarkRed)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.DarkRed)
                 .LineAddEnds.SetActive(1)
 
             End With
@@ -404,8 +404,8 @@ Partial Module ForestPlotRenderer
             With Axis(0)
                 .Active = 1
                 .CrossesAxis = ""
-                .TickMajor.Initialize(1, 1, 6, 0, Drawing.Color.Black)
-                .TickMinor.Initialize(0, 1, 3, 0, Drawing.Color.Black)
+                .TickMajor.ConfigureDefault(1, 1, 6, 0, Drawing.Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Drawing.Color.Black)
                 ' This switch uses the same subtype grouping as the data limits and the
                 ' reference-line texts. Ratio subtypes get Scale 2 and the others Scale 1. A new
                 ' subtype must be added to all of these switches consistently, or its range and
@@ -424,7 +424,7 @@ Partial Module ForestPlotRenderer
                 End Select
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 1
 
@@ -433,8 +433,8 @@ Partial Module ForestPlotRenderer
             With Axis(1)
                 .Active = 0
                 .CrossesAxis = ""
-                .TickMajor.Initialize(0, 1, 6, 0, Drawing.Color.Black)
-                .TickMinor.Initialize(0, 1, 3, 0, Drawing.Color.Black)
+                .TickMajor.ConfigureDefault(0, 1, 6, 0, Drawing.Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Drawing.Color.Black)
                 Select Case PlotSubType
                     Case _ForestSubType.Means
                         .Scale = 1
@@ -449,7 +449,7 @@ Partial Module ForestPlotRenderer
                 End Select
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 0
             End With
@@ -457,12 +457,12 @@ Partial Module ForestPlotRenderer
             With Axis(2)
                 .Active = 0
                 .CrossesAxis = ""
-                .TickMajor.Initialize(0, 1, 6, 0, Drawing.Color.Black)
-                .TickMinor.Initialize(0, 1, 3, 0, Drawing.Color.Black)
+                .TickMajor.ConfigureDefault(0, 1, 6, 0, Drawing.Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Drawing.Color.Black)
                 .Scale = 0
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 0
             End With
@@ -470,12 +470,12 @@ Partial Module ForestPlotRenderer
             With Axis(3)
                 .Active = 1
                 .CrossesAxis = ""
-                .TickMajor.Initialize(1, 1, 6, 0, Drawing.Color.Black)
-                .TickMinor.Initialize(0, 1, 3, 0, Drawing.Color.Black)
+                .TickMajor.ConfigureDefault(1, 1, 6, 0, Drawing.Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Drawing.Color.Black)
                 .Scale = 0
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 1
             End With
@@ -582,17 +582,17 @@ Partial Module ForestPlotRenderer
                 .Ref.Label.HortAlign(1) = 1
             End With
 
-            Axis(0).GridMajor.Initialize(0)
-            Axis(0).GridMinor.Initialize(0)
+            Axis(0).GridMajor.ApplyPreset(0)
+            Axis(0).GridMinor.ApplyPreset(0)
 
-            Axis(1).GridMajor.Initialize(0)
-            Axis(1).GridMinor.Initialize(0)
+            Axis(1).GridMajor.ApplyPreset(0)
+            Axis(1).GridMinor.ApplyPreset(0)
 
-            Axis(2).GridMajor.Initialize(1)
-            Axis(2).GridMinor.Initialize(1)
+            Axis(2).GridMajor.ApplyPreset(1)
+            Axis(2).GridMinor.ApplyPreset(1)
 
-            Axis(3).GridMajor.Initialize(1)
-            Axis(3).GridMinor.Initialize(1)
+            Axis(3).GridMajor.ApplyPreset(1)
+            Axis(3).GridMinor.ApplyPreset(1)
 
 
         End Sub

@@ -123,7 +123,7 @@ Partial Module ForestPlotRenderer
                 K += 1 : ShowAverageLine = CInt(NumberParser2.ParseNumericText(AR(K)))
 
                 K += 1 : AverageSymbol.AddFromClient(AR(K))
-                K += 1 : AverageLine.AddFromClient(AR(K))
+                K += 1 : AverageLine.Parse(AR(K))
                 K += 1 : AverageLineAddEnds.AddFromClient(AR(K))
                 K += 1 : ShowOrdered = CInt(NumberParser2.ParseNumericText(AR(K)))
                 K += 1 : ShowOrderByGroups = CInt(NumberParser2.ParseNumericText(AR(K)))
@@ -213,7 +213,7 @@ Partial Module ForestPlotRenderer
             Serialize &= Sep & ShowAverageLine.ToString
 
             Serialize &= Sep & AverageSymbol.GetToClient
-            Serialize &= Sep & AverageLine.GetToClient
+            Serialize &= Sep & AverageLine.Serialize
             Serialize &= Sep & AverageLineAddEnds.GetToClient
             Serialize &= Sep & ShowOrdered.ToString
             Serialize &= Sep & ShowOrderByGroups.ToString

@@ -284,14 +284,14 @@ Partial Public Structure PiePlotDataType
         Overlay = 0
         Alpha = 0.05
         N = 100
-        BackgroundFill.LoadFromString(StringTable.ReadString(50523))
+        BackgroundFill.Parse(StringTable.ReadString(50523))
         BackgroundTransparency = 0
         InteriorTransparency = 0
         ShowBackgroundFill = 1
         ShowBackgroundFrame = 0
         ShowInteriorFill = 1
         BackgroundFrame.Parse(StringTable.ReadString(50523))
-        InteriorFill.LoadFromString(StringTable.ReadString(50523))
+        InteriorFill.Parse(StringTable.ReadString(50523))
         NumPolys = 2
         NumConfLimits = 100
         NumSplines = 100
@@ -357,10 +357,10 @@ Partial Public Structure PiePlotDataType
         j=j+1 : ShowBackgroundFrame = CInt(NumberParser2.ParseNumericText(a(j)))
         j=j+1 : ShowInteriorFill = CInt(NumberParser2.ParseNumericText(a(j)))
         j=j+1 : BackgroundFrame.Parse(a(j))
-        j=j+1 : BackgroundFill.LoadFromString(a(j))
+        j=j+1 : BackgroundFill.Parse(a(j))
         j=j+1 : BackgroundTransparency = CInt(NumberParser2.ParseNumericText(a(j)))
         j=j+1 : InteriorTransparency = CInt(NumberParser2.ParseNumericText(a(j)))
-        j=j+1 : InteriorFill.LoadFromString(a(j))
+        j=j+1 : InteriorFill.Parse(a(j))
         j=j+1 : NumPolys = CInt(NumberParser2.ParseNumericText(a(j)))
         j=j+1 : NumConfLimits = CInt(NumberParser2.ParseNumericText(a(j)))
         j=j+1 : NumSplines = CInt(NumberParser2.ParseNumericText(a(j)))

@@ -927,7 +927,7 @@ Module GroupSequentialPlotSetup
 
             Me.PlotData.DataWidth = 500
             Me.PlotData.DataHeight = 500
-            Me.PlotData.BackgroundFrame.Initialize(_ObjectNumType.One, _LineDirection.Diagonal, 4, Color.Black)
+            Me.PlotData.BackgroundFrame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 4, Color.Black)
             Me.PlotData.BackgroundFrameAddEnds.SetActive(0)
             Me.PlotData.BackgroundFill.Reset(Color.White)
             Me.PlotData.InteriorFill.Reset(Color.White)
@@ -1145,7 +1145,7 @@ Module GroupSequentialPlotSetup
             Next
 
             Me.Legend.Fill.Reset(Color.White)
-            Me.Legend.Frame.Initialize(_ObjectNumType.One, _LineDirection.Diagonal, 1, Color.Black)
+            Me.Legend.Frame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 1, Color.Black)
             Me.Legend.FrameAddEnds.SetActive(0)
             Me.Legend.Label.InitNormalText10(1, "")
             Me.Legend.Label.ApplyLayoutPreset(5)
@@ -1484,31 +1484,31 @@ Module GroupSequentialPlotSetup
             Me.GridLine1(1).Active = 1
             ' This text is the same string that Axis(3).Ref.MinHold gets for subtypes 55 to 63.
             Me.GridLine1(1).Txt = StringTable.ReadString(5922)
-            Me.GridLine1(1).Line.Initialize(_ObjectNumType.One, _ObjectFormatSource.SingleBase, 0, 0, 0, 2, 1, Color.Purple)
+            Me.GridLine1(1).Line.ConfigureDetailed(_ObjectNumType.One, _ObjectFormatSource.SingleBase, 0, 0, 0, 2, 1, Color.Purple)
             Me.GridLine1(1).LineAddEnds.SetActive(1)
             Me.GridLine2(1).Active = 0
             Me.GridLine2(1).Txt = ""
-            Me.GridLine2(1).Line.Initialize(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
+            Me.GridLine2(1).Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
             Me.GridLine2(1).LineAddEnds.SetActive(1)
 
             Me.GridLine1(0).Active = 0
             Me.GridLine1(0).Txt = ""
-            Me.GridLine1(0).Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
+            Me.GridLine1(0).Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
             Me.GridLine1(0).LineAddEnds.SetActive(1)
             Me.GridLine2(0).Active = 0
             Me.GridLine2(0).Txt = ""
-            Me.GridLine2(0).Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
+            Me.GridLine2(0).Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
             Me.GridLine2(0).LineAddEnds.SetActive(1)
             Me.NoInt = 0
 
             ' The Z line starts hidden, while the four boundary lines start active.
             Me.LineZ.Active = False
-            Me.LineZ.Line.Initialize(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, 2, 0, 0, 1, 2, Color.LimeGreen)
+            Me.LineZ.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, 2, 0, 0, 1, 2, Color.LimeGreen)
             Me.LineZ.LineAddEnds.SetActive(0)
             Me.LineZ.Option1 = 1
 
             Me.LineEff1.Active = 1
-            Me.LineEff1.Line.Initialize(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, 2, 0, 0, 1, 2, Color.Blue)
+            Me.LineEff1.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, 2, 0, 0, 1, 2, Color.Blue)
             Me.LineEff1.LineAddEnds.SetActive(0)
             ' This Option1 value does not last: the final statement of this method sets
             ' LineEff1.Option1 to 0. The default that gets saved is therefore 0. Change that final
@@ -1516,43 +1516,43 @@ Module GroupSequentialPlotSetup
             Me.LineEff1.Option1 = 1
 
             Me.LineEff2.Active = 1
-            Me.LineEff2.Line.Initialize(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, 2, 0, 0, 1, 2, Color.MediumPurple)
+            Me.LineEff2.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, 2, 0, 0, 1, 2, Color.MediumPurple)
             Me.LineEff2.LineAddEnds.SetActive(0)
             Me.LineEff2.Option1 = 1
 
             Me.LineFut1.Active = 1
-            Me.LineFut1.Line.Initialize(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, 2, 0, 0, 1, 2, Color.LightBlue)
+            Me.LineFut1.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, 2, 0, 0, 1, 2, Color.LightBlue)
             Me.LineFut1.LineAddEnds.SetActive(0)
             Me.LineFut1.Option1 = 1
 
             Me.LineFut2.Active = 1
-            Me.LineFut2.Line.Initialize(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, 2, 0, 0, 1, 2, Color.Violet)
+            Me.LineFut2.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, 2, 0, 0, 1, 2, Color.Violet)
             Me.LineFut2.LineAddEnds.SetActive(0)
             Me.LineFut2.Option1 = 1
 
             Me.VLineZ.Active = False
-            Me.VLineZ.Line.Initialize(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, 2, 0, 0, 1, 1, Color.Black)
+            Me.VLineZ.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, 2, 0, 0, 1, 1, Color.Black)
             Me.VLineZ.LineAddEnds.SetActive(0)
             Me.VLineZ.Option1 = 1
 
             Me.VLineEff1.Active = False
-            Me.VLineEff1.Line.Initialize(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, 2, 0, 0, 1, 1, Color.Black)
+            Me.VLineEff1.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, 2, 0, 0, 1, 1, Color.Black)
             Me.VLineEff1.LineAddEnds.SetActive(0)
             Me.VLineEff1.Option1 = 1
 
             Me.VLineEff2.Active = False
-            Me.VLineEff2.Line.Initialize(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, 2, 0, 0, 1, 1, Color.Black)
+            Me.VLineEff2.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, 2, 0, 0, 1, 1, Color.Black)
             Me.VLineEff2.LineAddEnds.SetActive(0)
             ' VLineEff2 is the only vertical line whose Option1 starts at 0.
             Me.VLineEff2.Option1 = 0
 
             Me.VLineFut1.Active = False
-            Me.VLineFut1.Line.Initialize(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, 2, 0, 0, 1, 1, Color.Black)
+            Me.VLineFut1.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, 2, 0, 0, 1, 1, Color.Black)
             Me.VLineFut1.LineAddEnds.SetActive(0)
             Me.VLineFut1.Option1 = 1
 
             Me.VLineFut2.Active = False
-            Me.VLineFut2.Line.Initialize(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, 2, 0, 0, 1, 1, Color.Black)
+            Me.VLineFut2.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, 2, 0, 0, 1, 1, Color.Black)
             Me.VLineFut2.LineAddEnds.SetActive(0)
             Me.VLineFut2.Option1 = 1
 
@@ -1571,48 +1571,48 @@ Module GroupSequentialPlotSetup
             With Me.Axis(0)
                 .Active = 1
                 .CrossesAxis = ""
-                .TickMajor.Initialize(1, 1, 6, 0, Color.Black)
-                .TickMinor.Initialize(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(1, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 1
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 1
             End With
             With Me.Axis(1)
                 .Active = 0
                 .CrossesAxis = ""
-                .TickMajor.Initialize(0, 1, 6, 0, Color.Black)
-                .TickMinor.Initialize(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(0, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 1
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 0
             End With
             With Me.Axis(2)
                 .Active = 0
                 .CrossesAxis = ""
-                .TickMajor.Initialize(0, 1, 6, 0, Color.Black)
-                .TickMinor.Initialize(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(0, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 1
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 0
             End With
             With Me.Axis(3)
                 .Active = 1
                 .CrossesAxis = ""
-                .TickMajor.Initialize(1, 1, 6, 0, Color.Black)
-                .TickMinor.Initialize(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(1, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 1
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 1
             End With
@@ -1705,15 +1705,15 @@ Module GroupSequentialPlotSetup
             Me.Axis(2).Ref.Active = 0
             Me.Axis(2).Ref.Label.Active = 0
 
-            Me.Axis(0).GridMajor.Initialize(0)
-            Me.Axis(0).GridMinor.Initialize(0)
-            Me.Axis(1).GridMajor.Initialize(0)
-            Me.Axis(1).GridMinor.Initialize(0)
+            Me.Axis(0).GridMajor.ApplyPreset(0)
+            Me.Axis(0).GridMinor.ApplyPreset(0)
+            Me.Axis(1).GridMajor.ApplyPreset(0)
+            Me.Axis(1).GridMinor.ApplyPreset(0)
             ' Only axes 2 and 3 get grid lines initialised with 1; axes 0 and 1 get 0.
-            Me.Axis(2).GridMajor.Initialize(1)
-            Me.Axis(2).GridMinor.Initialize(1)
-            Me.Axis(3).GridMajor.Initialize(1)
-            Me.Axis(3).GridMinor.Initialize(1)
+            Me.Axis(2).GridMajor.ApplyPreset(1)
+            Me.Axis(2).GridMinor.ApplyPreset(1)
+            Me.Axis(3).GridMajor.ApplyPreset(1)
+            Me.Axis(3).GridMinor.ApplyPreset(1)
             Me.BorderBoxHort.InitializeDefaults(1)
             Me.BorderBoxVert.InitializeDefaults(0)
             Me.BorderDotHort.ApplyDefaults(1)
@@ -1973,23 +1973,23 @@ Module GroupSequentialPlotSetup
                 Me.FillDirection(9) = CInt(NumberParser2.ParseNumericText(Items(Count)))
 
                 Count += 1
-                Me.FillFmt(1).LoadFromString(Items(Count))
+                Me.FillFmt(1).Parse(Items(Count))
                 Count += 1
-                Me.FillFmt(2).LoadFromString(Items(Count))
+                Me.FillFmt(2).Parse(Items(Count))
                 Count += 1
-                Me.FillFmt(3).LoadFromString(Items(Count))
+                Me.FillFmt(3).Parse(Items(Count))
                 Count += 1
-                Me.FillFmt(4).LoadFromString(Items(Count))
+                Me.FillFmt(4).Parse(Items(Count))
                 Count += 1
-                Me.FillFmt(5).LoadFromString(Items(Count))
+                Me.FillFmt(5).Parse(Items(Count))
                 Count += 1
-                Me.FillFmt(6).LoadFromString(Items(Count))
+                Me.FillFmt(6).Parse(Items(Count))
                 Count += 1
-                Me.FillFmt(7).LoadFromString(Items(Count))
+                Me.FillFmt(7).Parse(Items(Count))
                 Count += 1
-                Me.FillFmt(8).LoadFromString(Items(Count))
+                Me.FillFmt(8).Parse(Items(Count))
                 Count += 1
-                Me.FillFmt(9).LoadFromString(Items(Count))
+                Me.FillFmt(9).Parse(Items(Count))
 
                 Count += 1
                 Me.FillShow(1) = CInt(NumberParser2.ParseNumericText(Items(Count)))

@@ -47,8 +47,8 @@ Partial Module HistogramAxis
          ' frequency polygon, normal and mean-line fills repeat this pattern.
          ReDim HistoParameters.Histo.FillG.Group(0)
          HistoParameters.Histo.FillG.Group(0).Transparency = 0
-         HistoParameters.Histo.FillG.Group(0).Fill.INIT(Color.Yellow)
-         HistoParameters.Histo.Border.Line.INIT(_ObjectNumType.One, _LineDirection.Diagonal, 1, Color.Brown)
+         HistoParameters.Histo.FillG.Group(0).Fill.Reset(Color.Yellow)
+         HistoParameters.Histo.Border.Line.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 1, Color.Brown)
 
          ExtentLimits.Version = 0
          ExtentLimits.NumGroups = 1
@@ -88,10 +88,10 @@ Partial Module HistogramAxis
 
          PlotDataSet.DataWidth = 500
          PlotDataSet.DataHeight = 500
-         PlotDataSet.BackgroundFrame.INIT(_ObjectNumType.One, _LineDirection.Diagonal, 4, Color.Black)
+         PlotDataSet.BackgroundFrame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 4, Color.Black)
          PlotDataSet.BackgroundFrameAddEnds.SetActive(0)
-         PlotDataSet.BackgroundFill.INIT(Color.White)
-         PlotDataSet.InteriorFill.INIT(Color.White)
+         PlotDataSet.BackgroundFill.Reset(Color.White)
+         PlotDataSet.InteriorFill.Reset(Color.White)
          PlotDataSet.BackgroundTransparency = 0
          PlotDataSet.InteriorTransparency = 0
          PlotDataSet.ShowBackgroundFill = 1
@@ -125,8 +125,8 @@ Partial Module HistogramAxis
             For g = 0 To .NumEntryOrder
                .EntryOrder(g) = g
             Next
-            .Fill.INIT(Color.White)
-            .Frame.INIT(_ObjectNumType.One, _LineDirection.Diagonal, 1, Color.Black)
+            .Fill.Reset(Color.White)
+            .Frame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 1, Color.Black)
             .FrameAddEnds.SetActive(0)
             .Label.InitPlainText8(1, StringTable.ReadString(564978))
             .Label2.InitPlainText8(0, StringTable.ReadString(25166))
@@ -237,13 +237,13 @@ Partial Module HistogramAxis
          With GridLine1(1)                                 'Vertical Major
             .Active = 0
             .Txt = ""
-            .Line.INIT(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
+            .Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
             .LineAddEnds.SetActive(0)
          End With
          With GridLine2(1)                                 'Vertical Major
             .Active = 0
             .Txt = ""
-            .Line.INIT(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
+            .Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
             .LineAddEnds.SetActive(0)
          End With
          With GridLine1(0)                                 'Horizontal Major
@@ -254,13 +254,13 @@ Partial Module HistogramAxis
                Case 1 : .Active = 1
             End Select
             .Txt = ""
-            .Line.INIT(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
+            .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
             .LineAddEnds.SetActive(0)
          End With
          With GridLine2(0)                                 'Vertical Major
             .Active = 0
             .Txt = ""
-            .Line.INIT(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
+            .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
             .LineAddEnds.SetActive(0)
          End With
 
@@ -268,9 +268,9 @@ Partial Module HistogramAxis
          DTraceLine.ActiveLine = 0
          DTraceLine.FillG.NumGroups = 0
          ReDim DTraceLine.FillG.Group(0)
-         DTraceLine.FillG.Group(0).Fill.INIT(Color.Blue)
+         DTraceLine.FillG.Group(0).Fill.Reset(Color.Blue)
          DTraceLine.FillG.Group(0).Transparency = 90
-         DTraceLine.Border.Line.INIT(_ObjectNumType.One, _LineDirection.Diagonal, 2, Color.Navy)
+         DTraceLine.Border.Line.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 2, Color.Navy)
          DTraceLine.Border.LineAddEnds.SetActive(0)
          DTraceNumCalcs = 50
          DTracePcntData = 40
@@ -279,28 +279,28 @@ Partial Module HistogramAxis
          FreqPoly.ActiveLine = 0
          FreqPoly.FillG.NumGroups = 0
          ReDim FreqPoly.FillG.Group(0)
-         FreqPoly.FillG.Group(0).Fill.INIT(Color.Purple)
+         FreqPoly.FillG.Group(0).Fill.Reset(Color.Purple)
          FreqPoly.FillG.Group(0).Transparency = 90
-         FreqPoly.Border.Line.INIT(_ObjectNumType.One, _LineDirection.Diagonal, 2, Color.Purple)
+         FreqPoly.Border.Line.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 2, Color.Purple)
          FreqPoly.Border.LineAddEnds.SetActive(0)
 
          Normal.ActiveFill = 0
          Normal.ActiveLine = 0
          Normal.FillG.NumGroups = 0
          ReDim Normal.FillG.Group(0)
-         Normal.FillG.Group(0).Fill.INIT(Color.LimeGreen)
+         Normal.FillG.Group(0).Fill.Reset(Color.LimeGreen)
          Normal.FillG.Group(0).Transparency = 90
-         Normal.Border.Line.INIT(_ObjectNumType.One, _LineDirection.Diagonal, 2, Color.DarkGreen)
+         Normal.Border.Line.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 2, Color.DarkGreen)
          Normal.Border.LineAddEnds.SetActive(0)
          NormalNumCalcs = 50
 
          With MeanLineHort
             .ActiveLine = 0
-            .Border.Line.INIT(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+            .Border.Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
             .Border.LineAddEnds.SetActive(0)
             .FillG.NumGroups = 0
             ReDim .FillG.Group(0)
-            .FillG.Group(0).Fill.INIT(Color.Purple)
+            .FillG.Group(0).Fill.Reset(Color.Purple)
          End With
 
          Meta.iExtend(0) = 5
@@ -315,40 +315,40 @@ Partial Module HistogramAxis
          With Axis(0)                                      'Y Axis, Left
             .Active = 1
             .CrossesAxis = ""
-            .TickMajor.INIT(1, 1, 6, 0, Color.Black)
-            .TickMinor.INIT(0, 1, 3, 0, Color.Black)
+            .TickMajor.ConfigureDefault(1, 1, 6, 0, Color.Black)
+            .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
             .Scale = 1
-            .Line.INIT(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+            .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
             .LineAddEnds.SetActive(1)
             .Line.Active = 1
          End With
          With Axis(1)                                      'Y Axis, Right
             .Active = 0
             .CrossesAxis = ""
-            .TickMajor.INIT(0, 1, 6, 0, Color.Black)
-            .TickMinor.INIT(0, 1, 3, 0, Color.Black)
+            .TickMajor.ConfigureDefault(0, 1, 6, 0, Color.Black)
+            .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
             .Scale = 1
-            .Line.INIT(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+            .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
             .LineAddEnds.SetActive(1)
             .Line.Active = 0
          End With
          With Axis(2)                                      'X Axis, Top
             .Active = 0
             .CrossesAxis = ""
-            .TickMajor.INIT(0, 1, 6, 0, Color.Black)
-            .TickMinor.INIT(0, 1, 3, 0, Color.Black)
+            .TickMajor.ConfigureDefault(0, 1, 6, 0, Color.Black)
+            .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
             .Scale = 1
-            .Line.INIT(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+            .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
             .LineAddEnds.SetActive(1)
             .Line.Active = 0
          End With
          With Axis(3)                                      'X Axis, Bottom
             .Active = 1
             .CrossesAxis = ""
-            .TickMajor.INIT(1, 1, 6, 0, Color.Black)
-            .TickMinor.INIT(0, 1, 3, 0, Color.Black)
+            .TickMajor.ConfigureDefault(1, 1, 6, 0, Color.Black)
+            .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
             .Scale = 1
-            .Line.INIT(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+            .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
             .LineAddEnds.SetActive(1)
             .Line.Active = 1
          End With
@@ -428,14 +428,14 @@ Partial Module HistogramAxis
          Axis(2).Ref.Label.Active = 0
 
          'Defaults for Grids
-         Axis(0).GridMajor.INIT(0)
-         Axis(0).GridMinor.INIT(0)
-         Axis(1).GridMajor.INIT(0)
-         Axis(1).GridMinor.INIT(0)
-         Axis(2).GridMajor.INIT(1)
-         Axis(2).GridMinor.INIT(1)
-         Axis(3).GridMajor.INIT(1)
-         Axis(3).GridMinor.INIT(1)
+         Axis(0).GridMajor.ApplyPreset(0)
+         Axis(0).GridMinor.ApplyPreset(0)
+         Axis(1).GridMajor.ApplyPreset(0)
+         Axis(1).GridMinor.ApplyPreset(0)
+         Axis(2).GridMajor.ApplyPreset(1)
+         Axis(2).GridMinor.ApplyPreset(1)
+         Axis(3).GridMajor.ApplyPreset(1)
+         Axis(3).GridMinor.ApplyPreset(1)
 
          'Defaults for the Box Plot Horizontal 
          BorderBoxHort.InitializeDefaults(1)

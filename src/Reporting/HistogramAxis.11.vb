@@ -363,7 +363,7 @@ Partial Module HistogramAxis
                 BinUnitType = 1
                 VertHort = 1
                 Faces = 1
-                Histo.Border.Line.Initialize(_ObjectNumType.One, _LineDirection.Horizontal, 2, Color.Black)
+                Histo.Border.Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 2, Color.Black)
                 Histo.Border.LineAddEnds.Initialize(0)
                 Histo.FillG.Group(0).Fill.Initialize(Color.Yellow)
                 Histo.FillG.Group(0).Transparency = 70
@@ -541,7 +541,7 @@ Partial Module HistogramAxis
             Version = 0
             ActiveFill = 0
             ActiveLine = 0
-            Border.Line.Initialize(_ObjectNumType.One, _LineDirection.Diagonal, 2, Color.DarkRed)
+            Border.Line.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 2, Color.DarkRed)
             Border.LineAddEnds.Initialize(0)
             FillG.Group(0).Fill.Initialize(Color.LightSalmon)
             FillG.Group(0).Transparency = 0

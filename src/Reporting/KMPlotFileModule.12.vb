@@ -208,14 +208,14 @@ Partial Module KMPlotFileModule
             SampleCount = 100
             ' The same table text is used as the default for the background fill, the frame and
             ' the interior fill.
-            BackgroundFill.Deserialize(StringTable.ReadString(50523))
+            BackgroundFill.Parse(StringTable.ReadString(50523))
             BackgroundTransparency = 0
             InteriorTransparency = 0
             ShowBackgroundFill = 1
             ShowBackgroundFrame = 0
             ShowInteriorFill = 1
             BackgroundFrame.Parse(StringTable.ReadString(50523))
-            InteriorFill.Deserialize(StringTable.ReadString(50523))
+            InteriorFill.Parse(StringTable.ReadString(50523))
             XMin = 0
             XMax = 0
             YMin = 0
@@ -264,13 +264,13 @@ Partial Module KMPlotFileModule
             Index += 1
             BackgroundFrame.Parse(Items(Index))
             Index += 1
-            BackgroundFill.Deserialize(Items(Index))
+            BackgroundFill.Parse(Items(Index))
             Index += 1
             BackgroundTransparency = CInt(NumberParser2.ParseNumericText(Items(Index)))
             Index += 1
             InteriorTransparency = CInt(NumberParser2.ParseNumericText(Items(Index)))
             Index += 1
-            InteriorFill.Deserialize(Items(Index))
+            InteriorFill.Parse(Items(Index))
             Index += 1
             XMin = NumberParser2.ParseNumericText(Items(Index))
             Index += 1

@@ -454,7 +454,7 @@ Partial Module KMPlotFileModule
                     lineFormat = AxisHelper.ResolveLineFormat(1, lineType.Line, plotLines, baseLines)
 
                     'in this case we want everything black, no matter what the groups settings are.
-                    If numGroups > 1 Then lineFormat.Fill.SetColor(Drawing.Color.Black)
+                    If numGroups > 1 Then lineFormat.Fill.Reset(Drawing.Color.Black)
 
                     Dim labelText As String = legend.TLab(labelIndex).TxT.Text
                     LegendLayout.DrawLegendEntry(1, graphType, labelIndex, entryIndex, labelText, True, True, legend, lineFormat, graphics)

@@ -23,28 +23,28 @@ Partial Module KMPlotFileModule
 			With PlotLines(1)
 				If Not Has1Group Then
 					.PlotLine.Active = 1
-					.PlotLine.Line.Defaults(_ObjectNumType.Group, _ObjectFormatSource.Multiple, 2, 0, 0, 1, 1, Color.Red)
+					.PlotLine.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Multiple, 2, 0, 0, 1, 1, Color.Red)
 					.PlotLine.LineAddEnds.SetActive(0)
 
 					.PlotLineShade.Active = _YesNo.No
 					.PlotLineShade.Defaults(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Red, 80)
 
 					.CLLine.Active = 0
-					.CLLine.Line.Defaults(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 2, 1, Color.Red)
+					.CLLine.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 2, 1, Color.Red)
 					.CLLine.LineAddEnds.SetActive(0)
 
 					.CLShade.Active = _YesNo.No
 					.CLShade.Defaults(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Red, 80)
 				Else
 					.PlotLine.Active = 1
-					.PlotLine.Line.Defaults(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, 2, 0, 0, 1, 1, Color.Blue)
+					.PlotLine.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, 2, 0, 0, 1, 1, Color.Blue)
 					.PlotLine.LineAddEnds.SetActive(0)
 
 					.PlotLineShade.Active = _YesNo.No
 					.PlotLineShade.Defaults(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, Color.Blue, 80)
 
 					.CLLine.Active = 0
-					.CLLine.Line.Defaults(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, 2, 0, 0, 2, 1, Color.Blue)
+					.CLLine.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, 2, 0, 0, 2, 1, Color.Blue)
 					.CLLine.LineAddEnds.SetActive(0)
 
 					.CLShade.Active = _YesNo.No
@@ -59,14 +59,14 @@ Partial Module KMPlotFileModule
 				Else
 					.PlotLine.Active = 0
 				End If
-				.PlotLine.Line.Defaults(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Red)
+				.PlotLine.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Red)
 				.PlotLine.LineAddEnds.SetActive(0)
 
 				.PlotLineShade.Active = _YesNo.No
 				.PlotLineShade.Defaults(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Red, 80)
 
 				.CLLine.Active = 0
-				.CLLine.Line.Defaults(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 2, 1, Color.Red)
+				.CLLine.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 2, 1, Color.Red)
 				.CLLine.LineAddEnds.SetActive(0)
 
 				.CLShade.Active = _YesNo.No
@@ -76,7 +76,7 @@ Partial Module KMPlotFileModule
 			With YRefValsLine
 				.Active = 0
 				.Txt = CStr(0.5)
-				.Line.Defaults(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, 2, 0, 0, 2, 1, Color.Black)
+				.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, 2, 0, 0, 2, 1, Color.Black)
 				.LineAddEnds.SetActive(0)
 			End With
 			With YRefValsLabs
@@ -95,7 +95,7 @@ Partial Module KMPlotFileModule
 			With XRefValsLine
 				.Active = 0
 				.Txt = ""
-				.Line.Defaults(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, 2, 0, 0, 2, 1, Color.Black)
+				.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, 2, 0, 0, 2, 1, Color.Black)
 				.LineAddEnds.SetActive(0)
 			End With
 			With XRefValsLabs
@@ -109,7 +109,7 @@ Partial Module KMPlotFileModule
 				Next i
 			End With
 
-			CensorTick.Defaults(0, _ObjectFormatSource.Group, 1, 4, 2, Color.Black)
+			CensorTick.Configure(0, _ObjectFormatSource.Group, 1, 4, 2, Color.Black)
 			CensorTick.FillSource = _ObjectFormatSource.Group
 			CensorSymShift = 0
 
@@ -128,10 +128,10 @@ Partial Module KMPlotFileModule
 			' Background data gets a diagonal reference line with no added ends. Any other data
 			' kind gets a horizontal line with ends.
 			If DataType = DataKind.Background Then
-				RefLineSingle.Line.Defaults(_ObjectNumType.One, _LineDirection.Diagonal, 3, Color.Black)
+				RefLineSingle.Line.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 3, Color.Black)
 				RefLineSingle.LineAddEnds.SetActive(0)
 			Else
-				RefLineSingle.Line.Defaults(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.Black)
+				RefLineSingle.Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.Black)
 				RefLineSingle.LineAddEnds.SetActive(1)
 			End If
 
@@ -183,11 +183,11 @@ Partial Module KMPlotFileModule
 			End Select
 
 			With PD
-				.BackgroundFrame.Defaults(_ObjectNumType.One, _LineDirection.Diagonal, 4, Color.Black)
+				.BackgroundFrame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 4, Color.Black)
 				.BackgroundFrameAddEnds.SetActive(0)
 
-				.BackgroundFill.Defaults(Color.White)
-				.InteriorFill.Defaults(Color.White)
+				.BackgroundFill.Reset(Color.White)
+				.InteriorFill.Reset(Color.White)
 
 				.BackgroundTransparency = 0
 				.InteriorTransparency = 0
@@ -227,25 +227,25 @@ Partial Module KMPlotFileModule
 			With GridLine1(1)
 				.Active = 0
 				.Txt = ""
-				.Line.Defaults(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
+				.Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
 				.LineAddEnds.SetActive(1)
 			End With
 			With GridLine2(1)
 				.Active = 0
 				.Txt = ""
-				.Line.Defaults(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
+				.Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
 				.LineAddEnds.SetActive(1)
 			End With
 			With GridLine1(0)
 				.Active = 0
 				.Txt = ""
-				.Line.Defaults(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
+				.Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
 				.LineAddEnds.SetActive(1)
 			End With
 			With GridLine2(0)
 				.Active = 0
 				.Txt = ""
-				.Line.Defaults(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
+				.Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
 				.LineAddEnds.SetActive(1)
 			End With
 
@@ -263,48 +263,48 @@ Partial Module KMPlotFileModule
 			With Axis(0)
 				.Active = 1
 				.CrossesAxis = ""
-				.TickMajor.Defaults(1, 1, 6, 0, Color.Black)
-				.TickMinor.Defaults(0, 1, 3, 0, Color.Black)
+				.TickMajor.ConfigureDefault(1, 1, 6, 0, Color.Black)
+				.TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
 				.Scale = 1
 				.LogBaseId = 8
 				.LogFormat = 0
-				.Line.Defaults(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+				.Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
 				.LineAddEnds.SetActive(1)
 				.Line.Active = 1
 			End With
 			With Axis(1)
 				.Active = 1
 				.CrossesAxis = ""
-				.TickMajor.Defaults(0, 1, 6, 0, Color.Black)
-				.TickMinor.Defaults(0, 1, 3, 0, Color.Black)
+				.TickMajor.ConfigureDefault(0, 1, 6, 0, Color.Black)
+				.TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
 				.Scale = 1
 				.LogBaseId = 8
 				.LogFormat = 0
-				.Line.Defaults(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+				.Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
 				.LineAddEnds.SetActive(1)
 				.Line.Active = 0
 			End With
 			With Axis(2)
 				.Active = 1
 				.CrossesAxis = ""
-				.TickMajor.Defaults(0, 1, 6, 0, Color.Black)
-				.TickMinor.Defaults(0, 1, 3, 0, Color.Black)
+				.TickMajor.ConfigureDefault(0, 1, 6, 0, Color.Black)
+				.TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
 				.Scale = 1
 				.LogBaseId = 8
 				.LogFormat = 0
-				.Line.Defaults(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+				.Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
 				.LineAddEnds.SetActive(1)
 				.Line.Active = 0
 			End With
 			With Axis(3)
 				.Active = 1
 				.CrossesAxis = ""
-				.TickMajor.Defaults(1, 1, 6, 0, Color.Black)
-				.TickMinor.Defaults(0, 1, 3, 0, Color.Black)
+				.TickMajor.ConfigureDefault(1, 1, 6, 0, Color.Black)
+				.TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
 				.Scale = 1
 				.LogBaseId = 8
 				.LogFormat = 0
-				.Line.Defaults(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+				.Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
 				.LineAddEnds.SetActive(1)
 				.Line.Active = 1
 			End With
@@ -394,14 +394,14 @@ Partial Module KMPlotFileModule
 				.Ref.Label.Active = 0
 			End With
 
-			Axis(0).GridMajor.Defaults(0)
-			Axis(0).GridMinor.Defaults(0)
-			Axis(1).GridMajor.Defaults(0)
-			Axis(1).GridMinor.Defaults(0)
-			Axis(2).GridMajor.Defaults(1)
-			Axis(2).GridMinor.Defaults(1)
-			Axis(3).GridMajor.Defaults(1)
-			Axis(3).GridMinor.Defaults(1)
+			Axis(0).GridMajor.ApplyPreset(0)
+			Axis(0).GridMinor.ApplyPreset(0)
+			Axis(1).GridMajor.ApplyPreset(0)
+			Axis(1).GridMinor.ApplyPreset(0)
+			Axis(2).GridMajor.ApplyPreset(1)
+			Axis(2).GridMinor.ApplyPreset(1)
+			Axis(3).GridMajor.ApplyPreset(1)
+			Axis(3).GridMinor.ApplyPreset(1)
 			' Every major grid starts off. Only the highlight branch below turns the grids back
 			' on, and only for axes 0 and 3.
 			Axis(0).GridMajor.Active = 0
@@ -415,14 +415,14 @@ Partial Module KMPlotFileModule
 			Select Case PlotType
 				Case PlotKind.ConfidenceBand, PlotKind.ShadingElement
 					PlotLines(2).PlotLine.Active = 0
-					Axis(0).TickMajor.Defaults(1, 1, 6, 0, Color.Black)
-					Axis(0).TickMinor.Defaults(1, 1, 3, 0, Color.Black)
-					Axis(3).TickMajor.Defaults(1, 1, 6, 0, Color.Black)
-					Axis(3).TickMinor.Defaults(1, 1, 3, 0, Color.Black)
-					Axis(2).TickMajor.Defaults(1, 1, 6, 0, Color.Black)
-					Axis(2).TickMinor.Defaults(1, 1, 3, 0, Color.Black)
-					Axis(1).TickMajor.Defaults(1, 1, 6, 0, Color.Black)
-					Axis(1).TickMinor.Defaults(1, 1, 3, 0, Color.Black)
+					Axis(0).TickMajor.ConfigureDefault(1, 1, 6, 0, Color.Black)
+					Axis(0).TickMinor.ConfigureDefault(1, 1, 3, 0, Color.Black)
+					Axis(3).TickMajor.ConfigureDefault(1, 1, 6, 0, Color.Black)
+					Axis(3).TickMinor.ConfigureDefault(1, 1, 3, 0, Color.Black)
+					Axis(2).TickMajor.ConfigureDefault(1, 1, 6, 0, Color.Black)
+					Axis(2).TickMinor.ConfigureDefault(1, 1, 3, 0, Color.Black)
+					Axis(1).TickMajor.ConfigureDefault(1, 1, 6, 0, Color.Black)
+					Axis(1).TickMinor.ConfigureDefault(1, 1, 3, 0, Color.Black)
 					Axis(0).Line.Active = 1
 					Axis(1).Line.Active = 1
 					Axis(2).Line.Active = 1

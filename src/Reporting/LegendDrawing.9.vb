@@ -195,8 +195,8 @@ Partial Module LegendDrawing
             ' The background frame is fully initialised but starts hidden, as ShowBackgroundFrame
             ' is 0 below.
             PlotData.BackgroundFrameAddEnds.SetActive(0)
-            PlotData.BackgroundFill.Init(Color.White)
-            PlotData.InteriorFill.Init(Color.White)
+            PlotData.BackgroundFill.Reset(Color.White)
+            PlotData.InteriorFill.Reset(Color.White)
             PlotData.BackgroundTransparency = 0
             PlotData.InteriorTransparency = 0
             PlotData.ShowBackgroundFill = 1
@@ -398,7 +398,7 @@ Partial Module LegendDrawing
             For i = 0 To Legend.NumEntryOrder
                 Legend.EntryOrder(i) = i
             Next
-            Legend.Fill.Init(Color.White)
+            Legend.Fill.Reset(Color.White)
             Legend.Frame.Init(Enums._ObjectNumType.One,
                               Enums._LineDirection.Diagonal,
                               1, Color.Black)
@@ -610,8 +610,8 @@ Partial Module LegendDrawing
             With Axis(0)
                 .Active = 1
                 .CrossesAxis = ""
-                .TickMajor.Init(1, 1, 6, 0, Color.Black)
-                .TickMinor.Init(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(1, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 1
                 .LogBaseId = 8
                 .LogFormat = 0
@@ -625,8 +625,8 @@ Partial Module LegendDrawing
             With Axis(1)
                 .Active = 0
                 .CrossesAxis = ""
-                .TickMajor.Init(0, 1, 6, 0, Color.Black)
-                .TickMinor.Init(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(0, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 1
                 .LogBaseId = 8
                 .LogFormat = 0
@@ -639,8 +639,8 @@ Partial Module LegendDrawing
             With Axis(2)
                 .Active = 0
                 .CrossesAxis = ""
-                .TickMajor.Init(0, 1, 6, 0, Color.Black)
-                .TickMinor.Init(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(0, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 0
                 .LogBaseId = 8
                 .LogFormat = 0
@@ -653,8 +653,8 @@ Partial Module LegendDrawing
             With Axis(3)
                 .Active = 1
                 .CrossesAxis = ""
-                .TickMajor.Init(1, 1, 6, 0, Color.Black)
-                .TickMinor.Init(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(1, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 0
                 .LogBaseId = 8
                 .LogFormat = 0
@@ -783,21 +783,21 @@ Partial Module LegendDrawing
                 .Label.HortAlign(1) = 1
             End With
 
-            Call Grid25.Init(2)
-            Call Grid50.Init(2)
-            Call Grid75.Init(2)
+            Call Grid25.ApplyPreset(2)
+            Call Grid50.ApplyPreset(2)
+            Call Grid75.ApplyPreset(2)
 
-            Axis(0).GridMajor.Init(0)
-            Axis(0).GridMinor.Init(0)
+            Axis(0).GridMajor.ApplyPreset(0)
+            Axis(0).GridMinor.ApplyPreset(0)
 
-            Axis(1).GridMajor.Init(0)
-            Axis(1).GridMinor.Init(0)
+            Axis(1).GridMajor.ApplyPreset(0)
+            Axis(1).GridMinor.ApplyPreset(0)
 
 
-            Axis(2).GridMajor.Init(1)
-            Axis(2).GridMinor.Init(1)
-            Axis(3).GridMajor.Init(1)
-            Axis(3).GridMinor.Init(1)
+            Axis(2).GridMajor.ApplyPreset(1)
+            Axis(2).GridMinor.ApplyPreset(1)
+            Axis(3).GridMajor.ApplyPreset(1)
+            Axis(3).GridMinor.ApplyPreset(1)
 
 
             ' Layout is applied last, after every axis, grid and label setting above has its

@@ -62,7 +62,7 @@ Partial Module LegendLayout
 								NewLine = AxisHelper.ResolveLineFormat(1, LineState(Lo).Line, SymbolGroups)
 								' With more than one group the single entry cannot stand for one
 								' group's color, so its fill is set to black.
-								If cpl > 1 Then NewLine.Fill.SetColor(Color.Black)
+								If cpl > 1 Then NewLine.Fill.Reset(Color.Black)
 								LegendAddPrint = Legend.TLab(Lo).TxT.Text
 
 								DrawLegendEntry(1, rn, Lo, Site, _

@@ -444,7 +444,7 @@ Partial Module LegendLayout
                             ' entry is drawn black instead of in group 1's color.
                             lineFormat = AxisHelper.ResolveLineFormat(1, lines(textIndex).Line, groups)
                             If (numGroups > 1) And (lines(textIndex).Line.FormatSource <> _ObjectFormatSource.SingleBase) Then
-                                lineFormat.Fill.SetColor(Color.Black)
+                                lineFormat.Fill.Reset(Color.Black)
                             End If
                             labelText = legend.TextLabels(textIndex).TxT.Text
                             DrawLegendEntry(1, legendNumber, textIndex, entryCount, labelText, True, True, legend, lineFormat, gr)
@@ -534,7 +534,7 @@ Partial Module LegendLayout
                         Case 0
                             lineFormat = AxisHelper.ResolveLineFormat(1, lines(textIndex).Line, symbols)
                             If (numGroups > 1) And (lines(textIndex).Line.FormatSource <> _ObjectFormatSource.SingleBase) Then
-                                lineFormat.Fill.SetColor(Color.Black)
+                                lineFormat.Fill.Reset(Color.Black)
                             End If
                             labelText = legend.TextLabels(textIndex).TxT.Text
                             DrawLegendEntry(1, legendNumber, textIndex, entryCount, labelText, True, True, legend, lineFormat, gr)

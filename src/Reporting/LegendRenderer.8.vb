@@ -167,7 +167,7 @@ Partial Module LegendRenderer
 
             ' The frame is set up, but ShowBackgroundFrame below keeps it hidden until it is
             ' switched on.
-            PD.BackgroundFrame.Initialize(_ObjectNumType.One, _LineDirection.Diagonal, 4, Color.Black)
+            PD.BackgroundFrame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 4, Color.Black)
             PD.BackgroundFrameAddEnds.SetActive(0)
             PD.BackgroundFill.Initialize(Color.White)
             PD.InteriorFill.Initialize(Color.White)
@@ -345,7 +345,7 @@ Partial Module LegendRenderer
                 Legend.EntryOrder(GroupId) = GroupId
             Next GroupId
             Legend.Fill.Initialize(Color.White)
-            Legend.Frame.Initialize(_ObjectNumType.One, _LineDirection.Diagonal, 1, Color.Black)
+            Legend.Frame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 1, Color.Black)
             Legend.FrameAddEnds.SetActive(0)
 
             ' <<<<<<<<<<Legend Label>>>>>>>>>>>>>>>>>>>>>>>>>>>
@@ -504,11 +504,11 @@ Partial Module LegendRenderer
                 If e = _ProcDataInputType.DiffsPlot Or e = _ProcDataInputType.DiffsPlot1 Then
                     .Active = 1
                     .Txt = StringTable.ReadString(5922)
-                    .Line.Initialize(_ObjectNumType.One, _ObjectFormatSource.SingleBase, 0, 0, 0, 17, 1, Color.Red)
+                    .Line.ConfigureDetailed(_ObjectNumType.One, _ObjectFormatSource.SingleBase, 0, 0, 0, 17, 1, Color.Red)
                 Else
                     .Active = 0
                     .Txt = ""
-                    .Line.Initialize(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
+                    .Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
                 End If
                 .LineAddEnds.SetActive(1)
             End With
@@ -517,7 +517,7 @@ Partial Module LegendRenderer
             With GridLine2(1)
                 .Active = 0
                 .Txt = ""
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
                 .LineAddEnds.SetActive(1)
             End With
 
@@ -525,14 +525,14 @@ Partial Module LegendRenderer
             With GridLine1(0) ' Reference lines
                 .Active = 0
                 .Txt = ""
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
                 .LineAddEnds.SetActive(1)
             End With
 
             With GridLine2(0)
                 .Active = 0
                 .Txt = ""
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
                 .LineAddEnds.SetActive(1)
             End With
 
@@ -553,48 +553,48 @@ Partial Module LegendRenderer
             With Axis(0)
                 .Active = 1
                 .CrossesAxis = ""
-                .TickMajor.Initialize(1, 1, 6, 0, Color.Black)
-                .TickMinor.Initialize(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(1, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 1  ' 0=arithmetic 1=log
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 1
             End With
             With Axis(1)
                 .Active = 0
                 .CrossesAxis = ""
-                .TickMajor.Initialize(0, 1, 6, 0, Color.Black)
-                .TickMinor.Initialize(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(0, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 1  ' 0=arithmetic 1=log
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 0
             End With
             With Axis(2)
                 .Active = 0
                 .CrossesAxis = ""
-                .TickMajor.Initialize(0, 1, 6, 0, Color.Black)
-                .TickMinor.Initialize(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(0, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 0  ' 0=arithmetic 1=log
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 0
             End With
             With Axis(3)
                 .Active = 1
                 .CrossesAxis = ""
-                .TickMajor.Initialize(1, 1, 6, 0, Color.Black)
-                .TickMinor.Initialize(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(1, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 0  ' 0=arithmetic 1=log
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 1
             End With
@@ -712,18 +712,18 @@ Partial Module LegendRenderer
             End With
 
             ' Grid lines
-            Grid25.Initialize(2)
-            Grid50.Initialize(2)
-            Grid75.Initialize(2)
+            Grid25.ApplyPreset(2)
+            Grid50.ApplyPreset(2)
+            Grid75.ApplyPreset(2)
 
-            Axis(0).GridMajor.Initialize(0)
-            Axis(0).GridMinor.Initialize(0)
-            Axis(1).GridMajor.Initialize(0)
-            Axis(1).GridMinor.Initialize(0)
-            Axis(2).GridMajor.Initialize(1)
-            Axis(2).GridMinor.Initialize(1)
-            Axis(3).GridMajor.Initialize(1)
-            Axis(3).GridMinor.Initialize(1)
+            Axis(0).GridMajor.ApplyPreset(0)
+            Axis(0).GridMinor.ApplyPreset(0)
+            Axis(1).GridMajor.ApplyPreset(0)
+            Axis(1).GridMinor.ApplyPreset(0)
+            Axis(2).GridMajor.ApplyPreset(1)
+            Axis(2).GridMinor.ApplyPreset(1)
+            Axis(3).GridMajor.ApplyPreset(1)
+            Axis(3).GridMinor.ApplyPreset(1)
 
             ' Runs last, so anything it assigns takes precedence over the values above.
             InitializeDefaults()

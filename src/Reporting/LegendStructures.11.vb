@@ -53,7 +53,7 @@ Partial Module LegendStructures
                 Next order
                 Label.Parse("")
                 Label2.Parse("")
-                Frame.Deserialize("")
+                Frame.Parse("")
                 FrameAddEnds.Active = 0
                 Fill.ParseFillFormat("")
                 GLabColorSource = 0
@@ -220,9 +220,9 @@ Partial Module LegendStructures
                     EntryOrder(order) = CInt(NumberParser2.ParseNumericText(s2(index)))
                 Next order
                 index += 1
-                Fill.ParseFillFormat(s2(index))
+                Fill.Parse(s2(index))
                 index += 1
-                Frame.Deserialize(s2(index))
+                Frame.Parse(s2(index))
                 index += 1
                 FrameAddEnds.Deserialize(s2(index))
                 index += 1

@@ -47,9 +47,9 @@ Partial Module LegendStructures
                 ' Label, Label2, Frame and Fill all start from the same default text.
                 Label.Parse(StringTable.ReadString(50523))
                 Label2.Parse(StringTable.ReadString(50523))
-                Frame.Deserialize(StringTable.ReadString(50523))
+                Frame.Parse(StringTable.ReadString(50523))
                 FrameAddEnds.Active = 0
-                Fill.ParseFillFormat(StringTable.ReadString(50523))
+                Fill.Parse(StringTable.ReadString(50523))
 
                 GLabColorSource = 0
                 GLabAngleAll = 0
@@ -220,9 +220,9 @@ Partial Module LegendStructures
                 index += 1
                 ' Composite settings such as fill, frame and labels each take exactly one item and
                 ' are parsed by their own methods.
-                Fill.ParseFillFormat(items(index))
+                Fill.Parse(items(index))
                 index += 1
-                Frame.Deserialize(items(index))
+                Frame.Parse(items(index))
                 index += 1
                 FrameAddEnds.Deserialize(items(index))
                 index += 1

@@ -541,9 +541,9 @@ Partial Module LegendStructures
             ' instead.
             K = K + 1
             If K <= NumWords Then
-                Fill.SetFromPointString(Words(K))
+                Fill.Parse(Words(K))
             Else
-                Fill.SetFromPointString(StringTable.ReadString(50523))
+                Fill.Parse(StringTable.ReadString(50523))
             End If
         End Sub
 

@@ -307,7 +307,7 @@ Namespace Reporting
                 Call Line45.Parse(fields(idx))
 
                 idx += 1
-                Call Line45Fill.ParseFillFormat(fields(idx))
+                Call Line45Fill.Parse(fields(idx))
 
                 idx += 1
                 Line45FillActive = CInt(NumberParser2.ParseNumericText(fields(idx)))

@@ -140,7 +140,7 @@ Partial Module LegendStructures
                 j = j + 1 : Yfactor = CDbl(NumberParser2.ParseNumericText(e(j)))
                 j = j + 1 : ExtraLines2.ParseLimits(e(j))
                 j = j + 1 : Line45.Parse(e(j))
-                j = j + 1 : Line45Fill.Deserialize(e(j))
+                j = j + 1 : Line45Fill.Parse(e(j))
                 j = j + 1 : Line45FillActive = CInt(NumberParser2.ParseNumericText(e(j)))
                 j = j + 1 : Line45FillDirection = CInt(NumberParser2.ParseNumericText(e(j)))
                 j = j + 1 : Line45FillTransparency = CInt(NumberParser2.ParseNumericText(e(j)))

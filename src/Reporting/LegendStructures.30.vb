@@ -212,7 +212,7 @@ Partial Module LegendStructures
                 Ct = Ct + 1
                 [Type] = CInt(NumberParser2.ParseNumericText(sarray(Ct)))
                 Ct = Ct + 1
-                Fill.Deserialize(sarray(Ct))
+                Fill.Parse(sarray(Ct))
             End If
         End Sub
 

@@ -125,7 +125,7 @@ Partial Module LegendStructures
                 i += 1 : Shape.Value = CInt(NumberParser2.ParseNumericText(info(i)))
                 i += 1 : Shape.FontName = info(i)
                 i += 1 : Shape.Text = info(i)
-                i += 1 : Fill.LoadFromString(info(i))
+                i += 1 : Fill.Parse(info(i))
 				' Records of exactly ten fields predate the transparency fields, so both
 				' transparencies default to zero. Each later threshold (12, 13) marks the next
 				' group of appended fields. A new field must go after Alphabet and get its own

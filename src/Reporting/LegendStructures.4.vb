@@ -206,7 +206,7 @@ Partial Module LegendStructures
         I += 1
         DotColorSource = CInt(NumberParser2.ParseNumericText(Items(I)))
         I += 1
-        DotFill.LoadFromString(Items(I))
+        DotFill.Parse(Items(I))
         I += 1
         DotTransparency = CInt(NumberParser2.ParseNumericText(Items(I)))
         I += 1
@@ -214,7 +214,7 @@ Partial Module LegendStructures
         I += 1
         DotStyle = CInt(NumberParser2.ParseNumericText(Items(I)))
         I += 1
-        Fill.LoadFromString(Items(I))
+        Fill.Parse(Items(I))
         I += 1
         FillTransparency = CInt(NumberParser2.ParseNumericText(Items(I)))
         I += 1

@@ -75,7 +75,7 @@ Partial Module LegendStructures
             Max += 1
             ' The fill's own text is carried as one field, so it cannot contain this separator
             ' without shifting TransparencyType and Transparency.
-            Fill.Add(Temps(Max))
+            Fill.Parse(Temps(Max))
             Max += 1
             TransparencyType = CInt(NumberParser2.ParseNumericText(Temps(Max)))
             Max += 1

@@ -77,7 +77,7 @@ Partial Module MosaicPlotting
 			PD.DataWidth = 500
 			PD.DataHeight = 500
 
-			PD.BackgroundFrame.Initialize(_ObjectNumType.One, _LineDirection.Diagonal, 4, Color.Black)
+			PD.BackgroundFrame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 4, Color.Black)
 			PD.BackgroundFrameAddEnds.SetActive(0)
 
 			PD.BackgroundFill.Initialize(Color.White)
@@ -143,7 +143,7 @@ Partial Module MosaicPlotting
 			Next
 
 			Legend.Fill.Initialize(Color.White)
-			Legend.Frame.Initialize(_ObjectNumType.One, _LineDirection.Diagonal, 1, Color.Black)
+			Legend.Frame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 1, Color.Black)
 			Legend.FrameAddEnds.SetActive(0)
 
 			Dim Str1 As String = CellClassifier.ChooseByFlag(NumFactors, StringTable.ReadString(564971), StringTable.ReadString(564978))
@@ -240,41 +240,41 @@ Partial Module MosaicPlotting
 
             BarExtendLine.Active = 0
             BarExtendLine.Txt = StringTable.ReadString(5922)
-			BarExtendLine.Line.Initialize(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.Black)
+			BarExtendLine.Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.Black)
 			BarExtendLine.LineAddEnds.SetActive(1)
 
             CustomExtendLine = _YesNo.No
 
             CumLine.Active = 0
             CumLine.Txt = StringTable.ReadString(28406)
-            CumLine.Line.Initialize(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
+            CumLine.Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
             CumLine.LineAddEnds.SetActive(1)
 
             With GridLine1(1)
 				.Active = 0
 				.Txt = ""
-				.Line.Initialize(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
+				.Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
 				.LineAddEnds.SetActive(1)
 			End With
 
 			With GridLine2(1)
 				.Active = 0
 				.Txt = ""
-				.Line.Initialize(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
+				.Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
 				.LineAddEnds.SetActive(1)
 			End With
 
 			With GridLine1(0)
 				.Active = 0
 				.Txt = ""
-				.Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
+				.Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
 				.LineAddEnds.SetActive(1)
 			End With
 
 			With GridLine2(0)
 				.Active = 0
 				.Txt = ""
-				.Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
+				.Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
 				.LineAddEnds.SetActive(1)
 			End With
 
@@ -294,14 +294,14 @@ Partial Module MosaicPlotting
                 .Active = 0
                 .CrossesAxis = ""
 
-                .TickMajor.Initialize(0, 1, 6, 0, Color.Black)
-                .TickMinor.Initialize(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(0, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
 
                 .Scale = 1
                 .LogBaseId = 8
                 .LogFormat = 0
 
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 0
             End With
@@ -310,14 +310,14 @@ Partial Module MosaicPlotting
                 .Active = 0
                 .CrossesAxis = ""
 
-                .TickMajor.Initialize(0, 1, 6, 0, Color.Black)
-                .TickMinor.Initialize(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(0, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
 
                 .Scale = 1
                 .LogBaseId = 8
                 .LogFormat = 0
 
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 0
             End With
@@ -325,14 +325,14 @@ Partial Module MosaicPlotting
             With Axis(2)
                 .Active = 0
                 .CrossesAxis = ""
-                .TickMajor.Initialize(0, 1, 6, 0, Color.Black)
-                .TickMinor.Initialize(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(0, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
 
                 .Scale = 0
                 .LogBaseId = 8
                 .LogFormat = 0
 
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 0
             End With
@@ -341,14 +341,14 @@ Partial Module MosaicPlotting
                 .Active = 0
                 .CrossesAxis = ""
 
-                .TickMajor.Initialize(0, 1, 6, 0, Color.Black)
-                .TickMinor.Initialize(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(0, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
 
                 .Scale = 0
                 .LogBaseId = 8
                 .LogFormat = 0
 
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 0
             End With
@@ -467,17 +467,17 @@ Partial Module MosaicPlotting
 			Axis(2).Ref.Label.HortAlign(1) = 1
 
 			' The grids of axes 0 and 1 are initialised with 0, and those of axes 2 and 3 with 1.
-			Axis(0).GridMajor.Initialize(0)
-			Axis(0).GridMinor.Initialize(0)
+			Axis(0).GridMajor.ApplyPreset(0)
+			Axis(0).GridMinor.ApplyPreset(0)
 
-            Axis(1).GridMajor.Initialize(0)
-			Axis(1).GridMinor.Initialize(0)
+            Axis(1).GridMajor.ApplyPreset(0)
+			Axis(1).GridMinor.ApplyPreset(0)
 
-            Axis(2).GridMajor.Initialize(1)
-            Axis(2).GridMinor.Initialize(1)
+            Axis(2).GridMajor.ApplyPreset(1)
+            Axis(2).GridMinor.ApplyPreset(1)
 
-            Axis(3).GridMajor.Initialize(1)
-            Axis(3).GridMinor.Initialize(1)
+            Axis(3).GridMajor.ApplyPreset(1)
+            Axis(3).GridMinor.ApplyPreset(1)
 	  End Sub
 
 

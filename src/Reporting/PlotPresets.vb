@@ -1889,14 +1889,14 @@ Module PlotPresets
                                 RefStructure)
             Axis(2).Ref.Active = 0
             Axis(2).Ref.Label.Active = 0
-            Axis(0).GridMajor.SetDefaults(0)
-            Axis(0).GridMinor.SetDefaults(0)
-            Axis(1).GridMajor.SetDefaults(0)
-            Axis(1).GridMinor.SetDefaults(0)
-            Axis(2).GridMajor.SetDefaults(1)
-            Axis(2).GridMinor.SetDefaults(1)
-            Axis(3).GridMajor.SetDefaults(1)
-            Axis(3).GridMinor.SetDefaults(1)
+            Axis(0).GridMajor.ApplyPreset(0)
+            Axis(0).GridMinor.ApplyPreset(0)
+            Axis(1).GridMajor.ApplyPreset(0)
+            Axis(1).GridMinor.ApplyPreset(0)
+            Axis(2).GridMajor.ApplyPreset(1)
+            Axis(2).GridMinor.ApplyPreset(1)
+            Axis(3).GridMajor.ApplyPreset(1)
+            Axis(3).GridMinor.ApplyPreset(1)
             'SUNFLOWER
             Sun.Active = 0
             Sun.NumXBins = 10

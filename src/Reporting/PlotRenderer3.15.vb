@@ -601,7 +601,7 @@ Partial Module PlotRenderer3
         Symbol.PcntSize = 100.0
 
         Symbol.Fill.Initialized = False
-        Symbol.Fill.FillColor(Color.Black)
+        Symbol.Fill.Reset(Color.Black)
         aa = 1
 
         ' The Image property is passed ByRef, so VB writes the new image back to the button when

@@ -13,7 +13,7 @@ Partial Module PlotRenderer3
         errBar.Version = 0
         errBar.Active = 1
         errBar.ShowErrorBars = showErrorBars
-        errBar.Line.Line.Init(ZENDEZO.Enums._ObjectNumType.Group, ZENDEZO.Enums._ObjectFormatSource.Group, 2, 0, 0, 1, 1, System.Drawing.Color.Black)
+        errBar.Line.Line.ConfigureDetailed(ZENDEZO.Enums._ObjectNumType.Group, ZENDEZO.Enums._ObjectFormatSource.Group, 2, 0, 0, 1, 1, System.Drawing.Color.Black)
         errBar.Line.LineAddEnds.Init(0)
         errBar.Direction = 2
         errBar.CenterType = 0

@@ -1047,8 +1047,8 @@ Namespace Reporting
         With Axis(AxisPos.Left)
           .Active = SwitchType.On
           .CrossesAxis = ""
-          .TickMajor.Initialize(SwitchType.On, 1, 6, 0, Color.Black)
-          .TickMinor.Initialize(SwitchType.Off, 1, 3, 0, Color.Black)
+          .TickMajor.ConfigureDefault(SwitchType.On, 1, 6, 0, Color.Black)
+          .TickMinor.ConfigureDefault(SwitchType.Off, 1, 3, 0, Color.Black)
           .Scale = 1
           .LogBaseId = 8
           .LogFormat = 0
@@ -1059,8 +1059,8 @@ Namespace Reporting
         With Axis(AxisPos.Right)
           .Active = SwitchType.Off
           .CrossesAxis = ""
-          .TickMajor.Initialize(SwitchType.Off, 1, 6, 0, Color.Black)
-          .TickMinor.Initialize(SwitchType.Off, 1, 3, 0, Color.Black)
+          .TickMajor.ConfigureDefault(SwitchType.Off, 1, 6, 0, Color.Black)
+          .TickMinor.ConfigureDefault(SwitchType.Off, 1, 3, 0, Color.Black)
           .Scale = 1
           .LogBaseId = 8
           .LogFormat = 0
@@ -1071,8 +1071,8 @@ Namespace Reporting
         With Axis(AxisPos.Bottom)
           .Active = SwitchType.Off
           .CrossesAxis = ""
-          .TickMajor.Initialize(SwitchType.Off, 1, 6, 0, Color.Black)
-          .TickMinor.Initialize(SwitchType.Off, 1, 3, 0, Color.Black)
+          .TickMajor.ConfigureDefault(SwitchType.Off, 1, 6, 0, Color.Black)
+          .TickMinor.ConfigureDefault(SwitchType.Off, 1, 3, 0, Color.Black)
           .Scale = 0
           .LogBaseId = 8
           .LogFormat = 0
@@ -1083,8 +1083,8 @@ Namespace Reporting
         With Axis(AxisPos.Top)
           .Active = SwitchType.On
           .CrossesAxis = ""
-          .TickMajor.Initialize(SwitchType.On, 1, 6, 0, Color.Black)
-          .TickMinor.Initialize(SwitchType.Off, 1, 3, 0, Color.Black)
+          .TickMajor.ConfigureDefault(SwitchType.On, 1, 6, 0, Color.Black)
+          .TickMinor.ConfigureDefault(SwitchType.Off, 1, 3, 0, Color.Black)
           .Scale = 0
           .LogBaseId = 8
           .LogFormat = 0
@@ -2036,8 +2036,8 @@ Namespace Reporting
         With Axis(AxisPos.Left)
           .Active = SwitchType.On
           .CrossesAxis = ""
-          .TickMajor.Initialize(SwitchType.Off, 1, 6, 0, Color.Black)
-          .TickMinor.Initialize(SwitchType.Off, 1, 3, 0, Color.Black)
+          .TickMajor.ConfigureDefault(SwitchType.Off, 1, 6, 0, Color.Black)
+          .TickMinor.ConfigureDefault(SwitchType.Off, 1, 3, 0, Color.Black)
           .Scale = 1
           .LogBaseId = 8
           .LogFormat = 0
@@ -2048,8 +2048,8 @@ Namespace Reporting
         With Axis(AxisPos.Right)
           .Active = SwitchType.On
           .CrossesAxis = ""
-          .TickMajor.Initialize(SwitchType.Off, 1, 6, 0, Color.Black)
-          .TickMinor.Initialize(SwitchType.Off, 1, 3, 0, Color.Black)
+          .TickMajor.ConfigureDefault(SwitchType.Off, 1, 6, 0, Color.Black)
+          .TickMinor.ConfigureDefault(SwitchType.Off, 1, 3, 0, Color.Black)
           .Scale = 1
           .LogBaseId = 8
           .LogFormat = 0
@@ -2060,8 +2060,8 @@ Namespace Reporting
         With Axis(AxisPos.Bottom)
           .Active = SwitchType.On
           .CrossesAxis = ""
-          .TickMajor.Initialize(SwitchType.Off, 1, 6, 0, Color.Black)
-          .TickMinor.Initialize(SwitchType.Off, 1, 3, 0, Color.Black)
+          .TickMajor.ConfigureDefault(SwitchType.Off, 1, 6, 0, Color.Black)
+          .TickMinor.ConfigureDefault(SwitchType.Off, 1, 3, 0, Color.Black)
           .Scale = 1
           .LogBaseId = 8
           .LogFormat = 0
@@ -2072,8 +2072,8 @@ Namespace Reporting
         With Axis(AxisPos.Top)
           .Active = SwitchType.On
           .CrossesAxis = ""
-          .TickMajor.Initialize(SwitchType.Off, 1, 6, 0, Color.Black)
-          .TickMinor.Initialize(SwitchType.Off, 1, 3, 0, Color.Black)
+          .TickMajor.ConfigureDefault(SwitchType.Off, 1, 6, 0, Color.Black)
+          .TickMinor.ConfigureDefault(SwitchType.Off, 1, 3, 0, Color.Black)
           .Scale = 1
           .LogBaseId = 8
           .LogFormat = 0

@@ -294,7 +294,7 @@ Module ScatterPlot3DModule
                Line45.Active = 0
          End Select
          Line45.Txt = ""
-         Line45.Line.Initialize(_ObjectNumType.One, _LineDirection.Diagonal, 1, Color.Black)
+         Line45.Line.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 1, Color.Black)
          Line45.LineAddEnds.SetActive(1)
 
          If SubType = 18 Then
@@ -369,7 +369,7 @@ Module ScatterPlot3DModule
 
          PlotData.DataWidth = 500
          PlotData.DataHeight = 500
-         PlotData.BackgroundFrame.Initialize(_ObjectNumType.One, _LineDirection.Diagonal, 4, Color.Black)
+         PlotData.BackgroundFrame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 4, Color.Black)
          PlotData.BackgroundFrameAddEnds.SetActive(0)
          PlotData.BackgroundFill.Reset(Color.White)
          PlotData.InteriorFill.Reset(Color.White)
@@ -425,7 +425,7 @@ Module ScatterPlot3DModule
             Legend.EntryOrder(j) = j
          Next
          Legend.Fill.Reset(Color.White)
-         Legend.Frame.Initialize(_ObjectNumType.One, _LineDirection.Diagonal, 1, Color.Gray)
+         Legend.Frame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 1, Color.Gray)
          Legend.FrameAddEnds.SetActive(0)
          Legend.Label.InitNormalText10(1, StringTable.ReadString(564978))
          Legend.Label.SetJustifiedLayout(ChartBuilder.LabelTarget.Rank7, ChartBuilder.Switch.Inactive, _Justification.Center, _Justification.Center)
@@ -508,32 +508,32 @@ Module ScatterPlot3DModule
 
          With DataLine(0)
             .Active = 0
-            .Line.SetStyle(_ObjectNumType.Group, _ObjectFormatSource.Group, 0, 0, 0, 1, 1, Color.Black)
+            .Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 0, 0, 0, 1, 1, Color.Black)
             .LineAddEnds.SetActive(0)
          End With
          With DataLine(1)
             .Active = 0
-            .Line.SetStyle(_ObjectNumType.Group, _ObjectFormatSource.Group, 0, 0, 0, 1, 1, Color.Black)
+            .Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 0, 0, 0, 1, 1, Color.Black)
             .LineAddEnds.SetActive(0)
          End With
          With DataLine(2)
             .Active = 0
-            .Line.SetStyle(_ObjectNumType.Group, _ObjectFormatSource.Group, 1, 0, 0, 1, 1, Color.Black)
+            .Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 1, 0, 0, 1, 1, Color.Black)
             .LineAddEnds.SetActive(0)
          End With
          With DataLine(3)
             .Active = 0
-            .Line.SetStyle(_ObjectNumType.Group, _ObjectFormatSource.Group, 1, 0, 0, 1, 1, Color.Black)
+            .Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 1, 0, 0, 1, 1, Color.Black)
             .LineAddEnds.SetActive(0)
          End With
          With DataLine(4)
             .Active = 0
-            .Line.SetStyle(_ObjectNumType.Group, _ObjectFormatSource.Group, 1, 0, 0, 1, 1, Color.Black)
+            .Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 1, 0, 0, 1, 1, Color.Black)
             .LineAddEnds.SetActive(0)
          End With
          With DataLine(5)
             .Active = 0
-            .Line.SetStyle(_ObjectNumType.Group, _ObjectFormatSource.Group, 1, 0, 0, 1, 1, Color.Black)
+            .Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 1, 0, 0, 1, 1, Color.Black)
             .LineAddEnds.SetActive(0)
          End With
 
@@ -563,7 +563,7 @@ Module ScatterPlot3DModule
             Case Else
                RegLine.Active = 0
          End Select
-         RegLine.Line.SetStyle(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
+         RegLine.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
          RegLine.LineAddEnds.SetActive(0)
          ' These three options decode to an intercept, X and Z (see DecodeRegressionOption), so
          ' the default fitted surface is a plane.
@@ -573,31 +573,31 @@ Module ScatterPlot3DModule
          RegLine.NumCalcs = 11
 
          RobRegM.Active = 0
-         RobRegM.Line.SetStyle(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
+         RobRegM.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
          RobRegM.LineAddEnds.SetActive(0)
          RobRegM.Option1 = 0
 
          RobRegQ.Active = 0
-         RobRegQ.Line.SetStyle(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
+         RobRegQ.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
          RobRegQ.LineAddEnds.SetActive(0)
          RobRegQ.Option1 = 0
 
          LinRegXY.Active = 0
-         LinRegXY.Line.SetStyle(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Blue)
+         LinRegXY.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Blue)
          LinRegXY.LineAddEnds.SetActive(0)
          LinRegXY.Option1 = 0
 
          OrthReg.Active = 0
-         OrthReg.Line.SetStyle(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.DarkGreen)
+         OrthReg.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.DarkGreen)
          OrthReg.LineAddEnds.SetActive(0)
          OrthReg.Option1 = 0
 
          ResidLine.Active = 0
-         ResidLine.Line.SetStyle(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
+         ResidLine.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
          ResidLine.LineAddEnds.SetActive(1)
 
          Poly.Active = 0
-         Poly.Line.SetStyle(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
+         Poly.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
          Poly.LineAddEnds.SetActive(0)
          Poly.NumCalcs = 200
          Poly.Option1 = 2
@@ -608,25 +608,25 @@ Module ScatterPlot3DModule
             CLInd.Active = 0
          End If
          CLInd.Active = 0
-         CLInd.Line.SetStyle(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
+         CLInd.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
          CLInd.LineAddEnds.SetActive(0)
          CLInd.NumCalcs = 200
          CLInd.Alpha = 0.05
 
          CLMean.Active = 0
-         CLMean.Line.SetStyle(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
+         CLMean.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
          CLMean.LineAddEnds.SetActive(0)
          CLMean.NumCalcs = 200
          CLMean.Alpha = 0.05
 
          ConBand.Active = 0
-         ConBand.Line.SetStyle(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Gray)
+         ConBand.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Gray)
          ConBand.LineAddEnds.SetActive(0)
          ConBand.NumCalcs = 200
          ConBand.Alpha = 0.05
 
          ProbEllipse.Active = 0
-         ProbEllipse.Line.SetStyle(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Green)
+         ProbEllipse.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Green)
          ProbEllipse.LineAddEnds.SetActive(0)
          ProbEllipse.NumCalcs = 200
          ProbEllipse.Alpha = 0.05
@@ -657,7 +657,7 @@ Module ScatterPlot3DModule
          ConnFill.Initialize(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
 
          Loess.Active = 0
-         Loess.Line.SetStyle(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
+         Loess.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
          Loess.LineAddEnds.SetActive(0)
          Loess.NumCalcs = 100
          Loess.Option1 = 40
@@ -665,13 +665,13 @@ Module ScatterPlot3DModule
          Loess.Option3 = 0
 
          MedSmooth.Active = 0
-         MedSmooth.Line.SetStyle(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
+         MedSmooth.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
          MedSmooth.LineAddEnds.SetActive(0)
          MedSmooth.NumCalcs = 200
          MedSmooth.Option1 = 5
 
          Spline.Active = 0
-         Spline.Line.SetStyle(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
+         Spline.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
          Spline.LineAddEnds.SetActive(0)
          Spline.NumCalcs = 200
          Spline.Option1 = 0
@@ -683,18 +683,18 @@ Module ScatterPlot3DModule
             Case Else
                ConnLine.Active = 0
          End Select
-         ConnLine.Line.SetStyle(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
+         ConnLine.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)
          ConnLine.LineAddEnds.SetActive(0)
          ConnLine.Option1 = 1
 
          MeanPlaneXLine.Active = 0
-         MeanPlaneXLine.Line.SetStyle(_ObjectNumType.Group, _ObjectFormatSource.Group, 1, 0, 0, 1, 1, Color.Black)
+         MeanPlaneXLine.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 1, 0, 0, 1, 1, Color.Black)
          MeanPlaneXLine.LineAddEnds.SetActive(0)
          MeanPlaneYLine.Active = 0
-         MeanPlaneYLine.Line.SetStyle(_ObjectNumType.Group, _ObjectFormatSource.Group, 0, 0, 0, 1, 1, Color.Black)
+         MeanPlaneYLine.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 0, 0, 0, 1, 1, Color.Black)
          MeanPlaneYLine.LineAddEnds.SetActive(0)
          MeanPlaneZLine.Active = 0
-         MeanPlaneZLine.Line.SetStyle(_ObjectNumType.Group, _ObjectFormatSource.Group, 0, 0, 0, 1, 1, Color.Black)
+         MeanPlaneZLine.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 0, 0, 0, 1, 1, Color.Black)
          MeanPlaneZLine.LineAddEnds.SetActive(0)
          MeanPlaneXFill.Active = _YesNo.No
          MeanPlaneXFill.Initialize(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
@@ -724,7 +724,7 @@ Module ScatterPlot3DModule
                .LogBaseId = 8
                .LogFormat = 0
             End If
-            .Line.SetStyle(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+            .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
             .LineAddEnds.SetActive(1)
             .Line.Active = 1
          End With
@@ -742,7 +742,7 @@ Module ScatterPlot3DModule
                .LogBaseId = 8
                .LogFormat = 0
             End If
-            .Line.SetStyle(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+            .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
             .LineAddEnds.SetActive(1)
             .Line.Active = 0
          End With
@@ -761,7 +761,7 @@ Module ScatterPlot3DModule
                   .LogBaseId = 8
                   .LogFormat = 0
             End Select
-            .Line.SetStyle(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+            .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
             .LineAddEnds.SetActive(1)
             .Line.Active = 0
          End With
@@ -780,7 +780,7 @@ Module ScatterPlot3DModule
                   .LogBaseId = 8
                   .LogFormat = 0
             End Select
-            .Line.SetStyle(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+            .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
             .LineAddEnds.SetActive(1)
             .Line.Active = 1
          End With
@@ -799,7 +799,7 @@ Module ScatterPlot3DModule
                   .LogBaseId = 8
                   .LogFormat = 0
             End Select
-            .Line.SetStyle(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+            .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
             .LineAddEnds.SetActive(1)
             .Line.Active = 1
          End With
@@ -909,16 +909,16 @@ Module ScatterPlot3DModule
          Axis(4).Ref.Active = 1
          Axis(4).Ref.Label.Active = 1
 
-         Axis(0).GridMajor.Reset(0)
-         Axis(0).GridMinor.Reset(0)
-         Axis(1).GridMajor.Reset(0)
-         Axis(1).GridMinor.Reset(0)
-         Axis(3).GridMajor.Reset(1)
-         Axis(3).GridMinor.Reset(1)
-         Axis(2).GridMajor.Reset(1)
-         Axis(2).GridMinor.Reset(1)
-         Axis(4).GridMajor.Reset(1)
-         Axis(4).GridMinor.Reset(1)
+         Axis(0).GridMajor.ApplyPreset(0)
+         Axis(0).GridMinor.ApplyPreset(0)
+         Axis(1).GridMajor.ApplyPreset(0)
+         Axis(1).GridMinor.ApplyPreset(0)
+         Axis(3).GridMajor.ApplyPreset(1)
+         Axis(3).GridMinor.ApplyPreset(1)
+         Axis(2).GridMajor.ApplyPreset(1)
+         Axis(2).GridMinor.ApplyPreset(1)
+         Axis(4).GridMajor.ApplyPreset(1)
+         Axis(4).GridMinor.ApplyPreset(1)
          ' Only the active axes 0, 2 and 4 get their major grid turned on.
          Axis(0).GridMajor.Active = 1
          Axis(2).GridMajor.Active = 1

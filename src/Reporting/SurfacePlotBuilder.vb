@@ -341,8 +341,8 @@ Namespace Reporting
                 With Axis(0)
                     .Active = 1
                     .CrossesAxis = StringTable.ReadString(564985)
-                    .TickMajor.SetStyle(1, 1, 3, 2, Color.Black)
-                    .TickMinor.SetStyle(0, 1, 2, 2, Color.Black)
+                    .TickMajor.ConfigureDefault(1, 1, 3, 2, Color.Black)
+                    .TickMinor.ConfigureDefault(0, 1, 2, 2, Color.Black)
                     ' For VIF the vertical axis uses Scale 2, the log scale read by ZRange.
                     ' LogBaseId 8 gives base 8 + 2 = 10 there. The X and depth axes also switch to
                     ' log for RidgeReg.
@@ -364,8 +364,8 @@ Namespace Reporting
                 With Axis(1)
                     .Active = 0
                     .CrossesAxis = StringTable.ReadString(565016)
-                    .TickMajor.SetStyle(0, 1, 3, 2, Color.Black)
-                    .TickMinor.SetStyle(0, 1, 2, 2, Color.Black)
+                    .TickMajor.ConfigureDefault(0, 1, 3, 2, Color.Black)
+                    .TickMinor.ConfigureDefault(0, 1, 2, 2, Color.Black)
                     Select Case PlotSubType
                         Case _PlotSubType.VIF
                             .Scale = 2
@@ -384,8 +384,8 @@ Namespace Reporting
                 With Axis(3)
                     .Active = 0
                     .CrossesAxis = StringTable.ReadString(565016)
-                    .TickMajor.SetStyle(0, 1, 3, 2, Color.Black)
-                    .TickMinor.SetStyle(0, 1, 2, 2, Color.Black)
+                    .TickMajor.ConfigureDefault(0, 1, 3, 2, Color.Black)
+                    .TickMinor.ConfigureDefault(0, 1, 2, 2, Color.Black)
                     Select Case PlotSubType
                         Case _PlotSubType.RidgeReg, _PlotSubType.VIF
                             .Scale = 2
@@ -404,8 +404,8 @@ Namespace Reporting
                 With Axis(2)
                     .Active = 1
                     .CrossesAxis = StringTable.ReadString(564985)
-                    .TickMajor.SetStyle(1, 1, 3, 2, Color.Black)
-                    .TickMinor.SetStyle(0, 1, 2, 2, Color.Black)
+                    .TickMajor.ConfigureDefault(1, 1, 3, 2, Color.Black)
+                    .TickMinor.ConfigureDefault(0, 1, 2, 2, Color.Black)
                     Select Case PlotSubType
                         Case _PlotSubType.RidgeReg, _PlotSubType.VIF
                             .Scale = 2
@@ -424,8 +424,8 @@ Namespace Reporting
                 With Axis(4)
                     .Active = 1
                     .CrossesAxis = StringTable.ReadString(565047)
-                    .TickMajor.SetStyle(1, 1, 3, 2, Color.Black)
-                    .TickMinor.SetStyle(0, 1, 2, 2, Color.Black)
+                    .TickMajor.ConfigureDefault(1, 1, 3, 2, Color.Black)
+                    .TickMinor.ConfigureDefault(0, 1, 2, 2, Color.Black)
                     Select Case PlotSubType
                         Case _PlotSubType.RidgeReg, _PlotSubType.VIF
                             .Scale = 2
@@ -553,16 +553,16 @@ Namespace Reporting
                 Axis(4).Ref.Active = 1
                 Axis(4).Ref.Label.Active = 1
 
-                Axis(0).GridMajor.SetDefaults(0)
-                Axis(0).GridMinor.SetDefaults(0)
-                Axis(1).GridMajor.SetDefaults(0)
-                Axis(1).GridMinor.SetDefaults(0)
-                Axis(3).GridMajor.SetDefaults(1)
-                Axis(3).GridMinor.SetDefaults(1)
-                Axis(2).GridMajor.SetDefaults(1)
-                Axis(2).GridMinor.SetDefaults(1)
-                Axis(4).GridMajor.SetDefaults(1)
-                Axis(4).GridMinor.SetDefaults(1)
+                Axis(0).GridMajor.ApplyPreset(0)
+                Axis(0).GridMinor.ApplyPreset(0)
+                Axis(1).GridMajor.ApplyPreset(0)
+                Axis(1).GridMinor.ApplyPreset(0)
+                Axis(3).GridMajor.ApplyPreset(1)
+                Axis(3).GridMinor.ApplyPreset(1)
+                Axis(2).GridMajor.ApplyPreset(1)
+                Axis(2).GridMinor.ApplyPreset(1)
+                Axis(4).GridMajor.ApplyPreset(1)
+                Axis(4).GridMinor.ApplyPreset(1)
 
                 Axis(0).GridMajor.Active = 1
                 Axis(2).GridMajor.Active = 1
@@ -694,7 +694,7 @@ Namespace Reporting
 
                 i += 1 : LightingScheme = CType(NumberParser2.ParseNumericText(SA(i)), ChartBuilder.LightingSchemeKind)
                 i += 1 : UseCustomLightColor = CType(NumberParser2.ParseNumericText(SA(i)), _YesNo)
-                i += 1 : CustomLightColor.LoadFromString(SA(i))
+                i += 1 : CustomLightColor.Parse(SA(i))
 
                 i += 1 : FillStrip(0).Deserialize(SA(i))
                 i += 1 : FillStrip(1).Deserialize(SA(i))
