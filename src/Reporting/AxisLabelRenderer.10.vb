@@ -170,7 +170,7 @@ Partial Module AxisLabelRenderer
 				Order(JJ) = CInt(NumberParser2.ParseNumericText(TestStr(ntokens)))
 			Next
 			ntokens = ntokens + 1
-			PlotData.LoadFromString(TestStr(ntokens))
+			PlotData.Parse(TestStr(ntokens))
 			ntokens = ntokens + 1
 			RegLine.Parse(TestStr(ntokens))
 			ntokens = ntokens + 1

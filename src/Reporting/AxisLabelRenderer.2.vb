@@ -45,7 +45,7 @@ Partial Module AxisLabelRenderer
         Dim NumGroups As Integer
 
         NumGroups = ProbPlot.PlotData.NumGroups
-        N = ProbPlot.PlotData.N
+        N = ProbPlot.PlotData.PointCount
         If NumGroups < 1 Then NumGroups = 1
 
         Dim RegParms(0) As GroupAccumulator
@@ -148,7 +148,7 @@ Partial Module AxisLabelRenderer
 
                         If YVal > ProbPlot.Axis(0).Ref.Maximum Then YVal = ProbPlot.Axis(0).Ref.Maximum
                         If YVal < ProbPlot.Axis(0).Ref.Minimum Then YVal = ProbPlot.Axis(0).Ref.Minimum
-                        PR = YVal * ProbPlot.Meta.Slope(ProbPlot.Meta.iY) + ProbPlot.Meta.Intercept(ProbPlot.Meta.iY)
+                        PR = YVal * ProbPlot.Meta.Slope(ProbPlot.Meta.YAxisIndex) + ProbPlot.Meta.Intercept(ProbPlot.Meta.YAxisIndex)
 
                         ' Residuals are drawn only for points whose Y lies inside the Axis(0)
                         ' range.
@@ -293,10 +293,10 @@ Partial Module AxisLabelRenderer
         End If
 
         '   Find the pixel points for the end points
-        PX1 = NewLoX * ProbPlot.Meta.Slope(ProbPlot.Meta.iX) + ProbPlot.Meta.Intercept(ProbPlot.Meta.iX)
-        PX2 = NewHiX * ProbPlot.Meta.Slope(ProbPlot.Meta.iX) + ProbPlot.Meta.Intercept(ProbPlot.Meta.iX)
-        PY1 = LoY * ProbPlot.Meta.Slope(ProbPlot.Meta.iY) + ProbPlot.Meta.Intercept(ProbPlot.Meta.iY)
-        PY2 = HiY * ProbPlot.Meta.Slope(ProbPlot.Meta.iY) + ProbPlot.Meta.Intercept(ProbPlot.Meta.iY)
+        PX1 = NewLoX * ProbPlot.Meta.Slope(ProbPlot.Meta.XAxisIndex) + ProbPlot.Meta.Intercept(ProbPlot.Meta.XAxisIndex)
+        PX2 = NewHiX * ProbPlot.Meta.Slope(ProbPlot.Meta.XAxisIndex) + ProbPlot.Meta.Intercept(ProbPlot.Meta.XAxisIndex)
+        PY1 = LoY * ProbPlot.Meta.Slope(ProbPlot.Meta.YAxisIndex) + ProbPlot.Meta.Intercept(ProbPlot.Meta.YAxisIndex)
+        PY2 = HiY * ProbPlot.Meta.Slope(ProbPlot.Meta.YAxisIndex) + ProbPlot.Meta.Intercept(ProbPlot.Meta.YAxisIndex)
 
         AxisHelper.DrawDirectedLine(_LineDirection.Diagonal, PX1, PY1, PX2, PY2, grp, ProbPlot.RegLine.Line, ProbPlot.Symbols, g)
     End Sub

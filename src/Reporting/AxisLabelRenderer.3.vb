@@ -9,7 +9,7 @@ Partial Module AxisLabelRenderer
         Prob.Meta.InitializeAxes((Prob.PlotData.Orientation))
 
 
-        Call Prob.PlotData.Reset()
+        Call Prob.PlotData.AllocateArrays()
 
 
         Dim LabelCt As Integer
@@ -255,11 +255,11 @@ Partial Module AxisLabelRenderer
                 AxisScaling.SetAxisSideFlags(Prob.Axis(0).Line.Active, Prob.Axis(0).Ref.Active, Prob.Meta.ShowAxis(3), Prob.Meta.ShowAxis(2))
 
 
-                Prob.PlotData.N = ct
+                Prob.PlotData.PointCount = ct
 
-                Prob.PlotData.LogScale(Prob.PlotData.iX) = Prob.Axis(2).Scale
+                Prob.PlotData.LogScale(Prob.PlotData.IndexX) = Prob.Axis(2).Scale
 
-                Prob.PlotData.LogScale(Prob.PlotData.iY) = Prob.Axis(0).Scale
+                Prob.PlotData.LogScale(Prob.PlotData.IndexY) = Prob.Axis(0).Scale
 
                 ' The probability axes are ranged from the percent extremes, not from PlotXMin and
                 ' PlotXMax.

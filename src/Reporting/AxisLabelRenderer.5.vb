@@ -535,13 +535,13 @@ Partial Module AxisLabelRenderer
         ' and shape before being resolved against the X intercept and slope. The horizontal axes
         ' below pass CrossesAxis directly and use the Y mapping.
         At = FormatPercentLabel(d.Axis(0).CrossesAxis, d.Axis(3).ProbDistribution, d.Axis(3).ProbShape)
-        d.Meta.AxisExactLoc(0) = ChartRenderer2.ResolveAxisOffset(At, d.Axis(0).ScaleOpposite, d.Axis(0).LogBaseIdOpposite, d.Meta.AxisLineLoc(0), d.Meta.AxisLineLoc(1), d.Meta.Intercept(d.Meta.iX), d.Meta.Slope(d.Meta.iX))
+        d.Meta.AxisExactLoc(0) = ChartRenderer2.ResolveAxisOffset(At, d.Axis(0).ScaleOpposite, d.Axis(0).LogBaseIdOpposite, d.Meta.AxisLineLoc(0), d.Meta.AxisLineLoc(1), d.Meta.Intercept(d.Meta.XAxisIndex), d.Meta.Slope(d.Meta.XAxisIndex))
         At = FormatPercentLabel(d.Axis(0).CrossesAxis, d.Axis(3).ProbDistribution, d.Axis(3).ProbShape)
-        d.Meta.AxisExactLoc(1) = ChartRenderer2.ResolveAxisOffset(At, d.Axis(1).ScaleOpposite, d.Axis(1).LogBaseIdOpposite, d.Meta.AxisLineLoc(1), d.Meta.AxisLineLoc(0), d.Meta.Intercept(d.Meta.iX), d.Meta.Slope(d.Meta.iX))
+        d.Meta.AxisExactLoc(1) = ChartRenderer2.ResolveAxisOffset(At, d.Axis(1).ScaleOpposite, d.Axis(1).LogBaseIdOpposite, d.Meta.AxisLineLoc(1), d.Meta.AxisLineLoc(0), d.Meta.Intercept(d.Meta.XAxisIndex), d.Meta.Slope(d.Meta.XAxisIndex))
         ' Each call passes the axis's own line location first and the opposite one second, so the
         ' exact location lies between the two axis lines.
-        d.Meta.AxisExactLoc(2) = ChartRenderer2.ResolveAxisOffset(d.Axis(2).CrossesAxis, d.Axis(2).ScaleOpposite, d.Axis(2).LogBaseIdOpposite, d.Meta.AxisLineLoc(2), d.Meta.AxisLineLoc(3), d.Meta.Intercept(d.Meta.iY), d.Meta.Slope(d.Meta.iY))
-        d.Meta.AxisExactLoc(3) = ChartRenderer2.ResolveAxisOffset(d.Axis(3).CrossesAxis, d.Axis(3).ScaleOpposite, d.Axis(3).LogBaseIdOpposite, d.Meta.AxisLineLoc(3), d.Meta.AxisLineLoc(2), d.Meta.Intercept(d.Meta.iY), d.Meta.Slope(d.Meta.iY))
+        d.Meta.AxisExactLoc(2) = ChartRenderer2.ResolveAxisOffset(d.Axis(2).CrossesAxis, d.Axis(2).ScaleOpposite, d.Axis(2).LogBaseIdOpposite, d.Meta.AxisLineLoc(2), d.Meta.AxisLineLoc(3), d.Meta.Intercept(d.Meta.YAxisIndex), d.Meta.Slope(d.Meta.YAxisIndex))
+        d.Meta.AxisExactLoc(3) = ChartRenderer2.ResolveAxisOffset(d.Axis(3).CrossesAxis, d.Axis(3).ScaleOpposite, d.Axis(3).LogBaseIdOpposite, d.Meta.AxisLineLoc(3), d.Meta.AxisLineLoc(2), d.Meta.Intercept(d.Meta.YAxisIndex), d.Meta.Slope(d.Meta.YAxisIndex))
 
     End Sub
 

@@ -305,16 +305,16 @@ Partial Module AxisLabelRenderer
         Dim TempX() As Double, w As Integer, rank() As Integer, TempY() As Double, TempXR() As Integer, TempYR() As Integer, yRank() As Integer, N As Integer
         ' If a vertical border is selected, then we must sort the Y values
         If ProbPlot.BorderDotVert.Active + ProbPlot.BorderBoxVert.Active + ProbPlot.BorderHistoVert.Active + ProbPlot.BorderDTraceVert.Active <> 0 Then
-            ReDim TempY(ProbPlot.PlotData.N)
-            ReDim yRank(ProbPlot.PlotData.N)
-            ReDim TempYR(ProbPlot.PlotData.N)
-            For N = 1 To ProbPlot.PlotData.N
+            ReDim TempY(ProbPlot.PlotData.PointCount)
+            ReDim yRank(ProbPlot.PlotData.PointCount)
+            ReDim TempYR(ProbPlot.PlotData.PointCount)
+            For N = 1 To ProbPlot.PlotData.PointCount
                 ' Values are unscaled back to data units before sorting, so the borders are built
                 ' on the data scale.
                 TempY(N) = PlotFormFactory.UnscaleValue(Pts(N).Y, ProbPlot.Axis(0).Scale, ProbPlot.Axis(0).LogBaseId)
             Next N
-            ArraySorter.ArgSortDoubles(ProbPlot.PlotData.N, TempY, yRank)
-            For N = 1 To ProbPlot.PlotData.N
+            ArraySorter.ArgSortDoubles(ProbPlot.PlotData.PointCount, TempY, yRank)
+            For N = 1 To ProbPlot.PlotData.PointCount
                 ' After sorting, TempYR(N) holds the group of the N-th smallest value, in step
                 ' with yRank.
                 TempYR(N) = Pts(yRank(N)).Group
@@ -322,15 +322,15 @@ Partial Module AxisLabelRenderer
         End If
         ' If a horizontal border is selected, then we must sort the X values
         If ProbPlot.BorderDotHort.Active + ProbPlot.BorderBoxHort.Active + ProbPlot.BorderHistoHort.Active + ProbPlot.BorderDTraceHort.Active <> 0 Then
-            ReDim TempX(ProbPlot.PlotData.N)
-            ReDim rank(ProbPlot.PlotData.N)
-            ReDim TempXR(ProbPlot.PlotData.N)
-            For w = 1 To ProbPlot.PlotData.N
+            ReDim TempX(ProbPlot.PlotData.PointCount)
+            ReDim rank(ProbPlot.PlotData.PointCount)
+            ReDim TempXR(ProbPlot.PlotData.PointCount)
+            For w = 1 To ProbPlot.PlotData.PointCount
                 TempX(w) = PlotFormFactory.UnscaleValue(Pts(w).X, ProbPlot.Axis(2).Scale, ProbPlot.Axis(2).LogBaseId)
                 TempXR(w) = Pts(w).Group
             Next w
-            ArraySorter.ArgSortDoubles(ProbPlot.PlotData.N, TempX, rank)
-            For w = 1 To ProbPlot.PlotData.N
+            ArraySorter.ArgSortDoubles(ProbPlot.PlotData.PointCount, TempX, rank)
+            For w = 1 To ProbPlot.PlotData.PointCount
                 TempXR(w) = Pts(rank(w)).Group
             Next w
         End If
@@ -338,7 +338,7 @@ Partial Module AxisLabelRenderer
         ' AxisLoc(2) to AxisLoc(3).
         Select Case ProbPlot.BorderDotVert.Active
             Case 1, 2
-                ProbPlot.BorderDotVert.N = ProbPlot.PlotData.N
+                ProbPlot.BorderDotVert.N = ProbPlot.PlotData.PointCount
                 ProbPlot.BorderDotVert.XMin = ProbPlot.Axis(0).Ref.Minimum
                 ProbPlot.BorderDotVert.XMax = ProbPlot.Axis(0).Ref.Maximum
                 ProbPlot.BorderDotVert.Bound1 = ProbPlot.Meta.AxisLoc(2)
@@ -347,7 +347,7 @@ Partial Module AxisLabelRenderer
         End Select
         Select Case ProbPlot.BorderDotHort.Active
             Case 1, 2
-                ProbPlot.BorderDotHort.N = ProbPlot.PlotData.N
+                ProbPlot.BorderDotHort.N = ProbPlot.PlotData.PointCount
                 ProbPlot.BorderDotHort.XMin = ProbPlot.Axis(3).Ref.Minimum
                 ProbPlot.BorderDotHort.XMax = ProbPlot.Axis(3).Ref.Maximum
                 ProbPlot.BorderDotHort.Bound1 = ProbPlot.Meta.AxisLoc(0)
@@ -358,7 +358,7 @@ Partial Module AxisLabelRenderer
 
         Select Case ProbPlot.BorderDTraceVert.Active
             Case 1 To 2
-                ProbPlot.BorderDTraceVert.N = ProbPlot.PlotData.N
+                ProbPlot.BorderDTraceVert.N = ProbPlot.PlotData.PointCount
                 ProbPlot.BorderDTraceVert.NumGroups = ProbPlot.PlotData.NumGroups
                 ProbPlot.BorderDTraceVert.XMin = ProbPlot.Axis(0).Ref.Minimum
                 ProbPlot.BorderDTraceVert.XMax = ProbPlot.Axis(0).Ref.Maximum
@@ -368,7 +368,7 @@ Partial Module AxisLabelRenderer
         End Select
         Select Case ProbPlot.BorderDTraceHort.Active
             Case 1 To 2
-                ProbPlot.BorderDTraceHort.N = ProbPlot.PlotData.N
+                ProbPlot.BorderDTraceHort.N = ProbPlot.PlotData.PointCount
                 ProbPlot.BorderDTraceHort.NumGroups = ProbPlot.PlotData.NumGroups
                 ProbPlot.BorderDTraceHort.XMin = ProbPlot.Axis(3).Ref.Minimum
                 ProbPlot.BorderDTraceHort.XMax = ProbPlot.Axis(3).Ref.Maximum
@@ -380,7 +380,7 @@ Partial Module AxisLabelRenderer
 
         Select Case ProbPlot.BorderHistoVert.Active
             Case 1 To 2
-                ProbPlot.BorderHistoVert.N = ProbPlot.PlotData.N
+                ProbPlot.BorderHistoVert.N = ProbPlot.PlotData.PointCount
                 ProbPlot.BorderHistoVert.NumGroups = ProbPlot.PlotData.NumGroups
                 ProbPlot.BorderHistoVert.XMin = ProbPlot.Axis(0).Ref.Minimum
                 ProbPlot.BorderHistoVert.XMax = ProbPlot.Axis(0).Ref.Maximum
@@ -390,7 +390,7 @@ Partial Module AxisLabelRenderer
         End Select
         Select Case ProbPlot.BorderHistoHort.Active
             Case 1 To 2
-                ProbPlot.BorderHistoHort.N = ProbPlot.PlotData.N
+                ProbPlot.BorderHistoHort.N = ProbPlot.PlotData.PointCount
                 ProbPlot.BorderHistoHort.NumGroups = ProbPlot.PlotData.NumGroups
                 ProbPlot.BorderHistoHort.XMin = ProbPlot.Axis(3).Ref.Minimum
                 ProbPlot.BorderHistoHort.XMax = ProbPlot.Axis(3).Ref.Maximum
@@ -401,7 +401,7 @@ Partial Module AxisLabelRenderer
 
         Select Case ProbPlot.BorderBoxVert.Active
             Case 1 To 2
-                ProbPlot.BorderBoxVert.N = ProbPlot.PlotData.N
+                ProbPlot.BorderBoxVert.N = ProbPlot.PlotData.PointCount
                 ProbPlot.BorderBoxVert.NumGroups = ProbPlot.PlotData.NumGroups
                 ProbPlot.BorderBoxVert.XMin = ProbPlot.Axis(0).Ref.Minimum
                 ProbPlot.BorderBoxVert.XMax = ProbPlot.Axis(0).Ref.Maximum
@@ -411,7 +411,7 @@ Partial Module AxisLabelRenderer
         End Select
         Select Case ProbPlot.BorderBoxHort.Active
             Case 1 To 2
-                ProbPlot.BorderBoxHort.N = ProbPlot.PlotData.N
+                ProbPlot.BorderBoxHort.N = ProbPlot.PlotData.PointCount
                 ProbPlot.BorderBoxHort.NumGroups = ProbPlot.PlotData.NumGroups
                 ProbPlot.BorderBoxHort.XMin = ProbPlot.Axis(3).Ref.Minimum
                 ProbPlot.BorderBoxHort.XMax = ProbPlot.Axis(3).Ref.Maximum

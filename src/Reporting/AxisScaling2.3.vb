@@ -16,7 +16,7 @@ Partial Module AxisScaling2
         Plt.MFName = SPL.SPL.MetaFileName
         Plt.Meta.InitializeAxes(Plt.PlotData.Orientation)
 
-        Plt.PlotData.Initialize()
+        Plt.PlotData.AllocateArrays()
         Dim Extra As Int32 = 2
         Dim RowID As Int32
         Dim VarID As Int32
@@ -287,7 +287,7 @@ Partial Module AxisScaling2
                 Plt.Axis(Plt.Parms.VtDen).Scale = 1
                 Plt.Axis(Plt.Parms.HtHet).Scale = 0
                 Plt.Axis(Plt.Parms.HtDen).Scale = 1
-                Plt.PlotData.N = NumCols
+                Plt.PlotData.PointCount = NumCols
 
                 Plt.PlotData.LogScale(iX) = Plt.Axis(Plt.Parms.HtHet).Scale
                 Plt.PlotData.LogScale(iY) = Plt.Axis(Plt.Parms.VtDen).Scale

@@ -37,7 +37,7 @@ Partial Module AxisScaling2
             ByRef hDc As Graphics)
 
         ' With fewer than two points nothing is drawn, not even the heatmap or its frame.
-        If (den.PlotData.N < 2) Then Exit Sub
+        If (den.PlotData.PointCount < 2) Then Exit Sub
         Dim outFillG, fillG As LegendStructures.FillGroupsStructure
         Dim outLineG, lineG As LegendStructures.LineType
         Dim x1, y1, mx1, my1, x2, y2, mx2, my2 As Double
@@ -334,13 +334,13 @@ Partial Module AxisScaling2
         End If
 
         If (den.Parms.DistanceDirection = 0) Then
-            rootX = CInt(d1.DendroRows(d1.NumRows).X1 * den.Meta.Slope(den.Meta.iX) + den.Meta.Intercept(den.Meta.iX))
-            rootY = CInt(d1.DendroRows(d1.NumRows).Y1 * den.Meta.Slope(den.Meta.iY) + den.Meta.Intercept(den.Meta.iY))
-            axisEndY = CInt(den.Meta.Max(den.Meta.iY) * den.Meta.Slope(den.Meta.iY) + den.Meta.Intercept(den.Meta.iY))
+            rootX = CInt(d1.DendroRows(d1.NumRows).X1 * den.Meta.Slope(den.Meta.XAxisIndex) + den.Meta.Intercept(den.Meta.XAxisIndex))
+            rootY = CInt(d1.DendroRows(d1.NumRows).Y1 * den.Meta.Slope(den.Meta.YAxisIndex) + den.Meta.Intercept(den.Meta.YAxisIndex))
+            axisEndY = CInt(den.Meta.Max(den.Meta.YAxisIndex) * den.Meta.Slope(den.Meta.YAxisIndex) + den.Meta.Intercept(den.Meta.YAxisIndex))
         Else
-            rootX = CInt(d1.DendroRows(d1.NumRows).X1 * den.Meta.Slope(den.Meta.iX) + den.Meta.Intercept(den.Meta.iX))
-            rootY = CInt(d1.DendroRows(d1.NumRows).Y1 * den.Meta.Slope(den.Meta.iY) + den.Meta.Intercept(den.Meta.iY))
-            axisEndY = CInt(den.Meta.Min(den.Meta.iY) * den.Meta.Slope(den.Meta.iY) + den.Meta.Intercept(den.Meta.iY))
+            rootX = CInt(d1.DendroRows(d1.NumRows).X1 * den.Meta.Slope(den.Meta.XAxisIndex) + den.Meta.Intercept(den.Meta.XAxisIndex))
+            rootY = CInt(d1.DendroRows(d1.NumRows).Y1 * den.Meta.Slope(den.Meta.YAxisIndex) + den.Meta.Intercept(den.Meta.YAxisIndex))
+            axisEndY = CInt(den.Meta.Min(den.Meta.YAxisIndex) * den.Meta.Slope(den.Meta.YAxisIndex) + den.Meta.Intercept(den.Meta.YAxisIndex))
         End If
 
         ' The brush type is set once here. Only SolidColor changes per cell.

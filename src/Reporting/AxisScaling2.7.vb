@@ -274,13 +274,13 @@ Partial Module AxisScaling2
 
         ' This needs AxisLineLoc from LayoutAxisPlacement. The left/right pair resolves against
         ' the iX scale and the Het/Den pair against iY, each against its opposite line.
-        D.Meta.AxisExactLoc(iHtLef) = ChartRenderer2.ResolveAxisOffset(D.Axis(iHtLef).CrossesAxis, D.Axis(iHtLef).ScaleOpposite, D.Axis(iHtLef).LogBaseIdOpposite, D.Meta.AxisLineLoc(iHtLef), D.Meta.AxisLineLoc(iHtRgt), D.Meta.Intercept(D.Meta.iX), D.Meta.Slope(D.Meta.iX))
+        D.Meta.AxisExactLoc(iHtLef) = ChartRenderer2.ResolveAxisOffset(D.Axis(iHtLef).CrossesAxis, D.Axis(iHtLef).ScaleOpposite, D.Axis(iHtLef).LogBaseIdOpposite, D.Meta.AxisLineLoc(iHtLef), D.Meta.AxisLineLoc(iHtRgt), D.Meta.Intercept(D.Meta.XAxisIndex), D.Meta.Slope(D.Meta.XAxisIndex))
 
-        D.Meta.AxisExactLoc(iHtRgt) = ChartRenderer2.ResolveAxisOffset(D.Axis(iHtRgt).CrossesAxis, D.Axis(iHtRgt).ScaleOpposite, D.Axis(iHtRgt).LogBaseIdOpposite, D.Meta.AxisLineLoc(iHtRgt), D.Meta.AxisLineLoc(iHtLef), D.Meta.Intercept(D.Meta.iX), D.Meta.Slope(D.Meta.iX))
+        D.Meta.AxisExactLoc(iHtRgt) = ChartRenderer2.ResolveAxisOffset(D.Axis(iHtRgt).CrossesAxis, D.Axis(iHtRgt).ScaleOpposite, D.Axis(iHtRgt).LogBaseIdOpposite, D.Meta.AxisLineLoc(iHtRgt), D.Meta.AxisLineLoc(iHtLef), D.Meta.Intercept(D.Meta.XAxisIndex), D.Meta.Slope(D.Meta.XAxisIndex))
 
-        D.Meta.AxisExactLoc(iVtHet) = ChartRenderer2.ResolveAxisOffset(D.Axis(iVtHet).CrossesAxis, D.Axis(iVtHet).ScaleOpposite, D.Axis(iVtHet).LogBaseIdOpposite, D.Meta.AxisLineLoc(iVtHet), D.Meta.AxisLineLoc(iVtDen), D.Meta.Intercept(D.Meta.iY), D.Meta.Slope(D.Meta.iY))
+        D.Meta.AxisExactLoc(iVtHet) = ChartRenderer2.ResolveAxisOffset(D.Axis(iVtHet).CrossesAxis, D.Axis(iVtHet).ScaleOpposite, D.Axis(iVtHet).LogBaseIdOpposite, D.Meta.AxisLineLoc(iVtHet), D.Meta.AxisLineLoc(iVtDen), D.Meta.Intercept(D.Meta.YAxisIndex), D.Meta.Slope(D.Meta.YAxisIndex))
 
-        D.Meta.AxisExactLoc(iVtDen) = ChartRenderer2.ResolveAxisOffset(D.Axis(iVtDen).CrossesAxis, D.Axis(iVtDen).ScaleOpposite, D.Axis(iVtDen).LogBaseIdOpposite, D.Meta.AxisLineLoc(iVtDen), D.Meta.AxisLineLoc(iVtHet), D.Meta.Intercept(D.Meta.iY), D.Meta.Slope(D.Meta.iY))
+        D.Meta.AxisExactLoc(iVtDen) = ChartRenderer2.ResolveAxisOffset(D.Axis(iVtDen).CrossesAxis, D.Axis(iVtDen).ScaleOpposite, D.Axis(iVtDen).LogBaseIdOpposite, D.Meta.AxisLineLoc(iVtDen), D.Meta.AxisLineLoc(iVtHet), D.Meta.Intercept(D.Meta.YAxisIndex), D.Meta.Slope(D.Meta.YAxisIndex))
 
 	End Sub
 	

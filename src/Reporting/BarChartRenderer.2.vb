@@ -41,7 +41,7 @@ Partial Module BarChartRenderer
             withinPoints As Point(), withinMinMax As XYMinMaxType,
             betweenGroup As Integer, betweenSub As Integer, betweenCount As Integer, betweenFill As Integer,
             betweenPoints As Point(), betweenMinMax As XYMinMaxType
-        If chart.PlotData.N < 1 Then Exit Sub
+        If chart.PlotData.PointCount < 1 Then Exit Sub
         xRange = Math.Abs(chart.BarS.XMax - chart.BarS.XMin)
         ' A zero span would divide by zero in groupRatio and xScale, so 1 is used instead.
         If xRange = 0 Then xRange = 1
@@ -63,7 +63,7 @@ Partial Module BarChartRenderer
         yRange = Math.Abs(chart.BarS.YMax - chart.BarS.YMin)
         ' Guards yScale against division by zero when the value limits are equal.
         If yRange <= 0 Then yRange = 1
-        yScale = Math.Abs(chart.Meta.AxisLoc(chart.Meta.HiGrp) - chart.Meta.AxisLoc(chart.Meta.LoGrp)) / yRange
+        yScale = Math.Abs(chart.Meta.AxisLoc(chart.Meta.HighGroup) - chart.Meta.AxisLoc(chart.Meta.LowGroup)) / yRange
         xScale = Math.Abs(chart.Meta.AxisLoc(chart.Meta.HiNum) - chart.Meta.AxisLoc(chart.Meta.LoNum)) / xRange
         ReDim groupOffsets(chart.BoxData.NumGrp1s)
         For grp = 1 To chart.BoxData.NumGrp1s
@@ -86,7 +86,7 @@ Partial Module BarChartRenderer
             ' Offsets are in group-axis units from the axis minimum. They are stored at the
             ' display position, so with the order reversed, group i lands at the reference value
             ' of group NumGrp1s - i + 1.
-            groupOffsets(groupPos) = chart.Axis(chart.Meta.LoGrp).Ref.RefValue(grp) - chart.Axis(chart.Meta.HiGrp).Ref.Minimum
+            groupOffsets(groupPos) = chart.Axis(chart.Meta.LowGroup).Ref.RefValue(grp) - chart.Axis(chart.Meta.HighGroup).Ref.Minimum
         Next grp
         ' The array is zero-based, so group g and subgroup s use cell (g - 1, s - 1). Cells of
         ' skipped bars keep Loaded False and are left out of the linking lines.
@@ -249,24 +249,24 @@ Partial Module BarChartRenderer
                         ' Value to pixel is AxisLoc(LoGrp) - (v - YMin) * yScale * direction.
                         ' Example: axis at 500, YMin 0, yScale 2 and v 30 give 440, which is 60
                         ' pixels above the axis when not rotated.
-                        posTop = chart.Meta.AxisLoc(chart.Meta.LoGrp) - (posSum - chart.BarS.YMin) * yScale * direction
-                        posPrevTop = chart.Meta.AxisLoc(chart.Meta.LoGrp) - (prevPosSum - chart.BarS.YMin) * yScale * direction
+                        posTop = chart.Meta.AxisLoc(chart.Meta.LowGroup) - (posSum - chart.BarS.YMin) * yScale * direction
+                        posPrevTop = chart.Meta.AxisLoc(chart.Meta.LowGroup) - (prevPosSum - chart.BarS.YMin) * yScale * direction
                     Else
-                        negTop = chart.Meta.AxisLoc(chart.Meta.LoGrp) - (negSum - chart.BarS.YMin) * yScale * direction
-                        negPrevTop = chart.Meta.AxisLoc(chart.Meta.LoGrp) - (prevNegSum - chart.BarS.YMin) * yScale * direction
+                        negTop = chart.Meta.AxisLoc(chart.Meta.LowGroup) - (negSum - chart.BarS.YMin) * yScale * direction
+                        negPrevTop = chart.Meta.AxisLoc(chart.Meta.LowGroup) - (prevNegSum - chart.BarS.YMin) * yScale * direction
                     End If
                     barCenter = (barLeft + barRight) / 2
                     Select Case chart.BarFillDirection
                         Case ZENDEZO.Enums._BarFillDirection.Up
                             ' (YMin - YMin) is always zero, so Up fills from the HiGrp axis
                             ' location and Down fills from the LoGrp location.
-                            zeroLoc = chart.Meta.AxisLoc(chart.Meta.HiGrp) - (chart.BarS.YMin - chart.BarS.YMin) * yScale * direction
+                            zeroLoc = chart.Meta.AxisLoc(chart.Meta.HighGroup) - (chart.BarS.YMin - chart.BarS.YMin) * yScale * direction
                         Case ZENDEZO.Enums._BarFillDirection.Down
-                            zeroLoc = chart.Meta.AxisLoc(chart.Meta.LoGrp) - (chart.BarS.YMin - chart.BarS.YMin) * yScale * direction
+                            zeroLoc = chart.Meta.AxisLoc(chart.Meta.LowGroup) - (chart.BarS.YMin - chart.BarS.YMin) * yScale * direction
                         Case Else
                             'Fill from the zero line
                             zeroLoc = PlotFormFactory.UnscaleValue(0, chart.Axis(chart.Meta.LoNum).Scale, chart.Axis(chart.Meta.LoNum).LogBaseId)
-                            zeroLoc = chart.Meta.AxisLoc(chart.Meta.LoGrp) - (zeroLoc - chart.BarS.YMin) * yScale * direction
+                            zeroLoc = chart.Meta.AxisLoc(chart.Meta.LowGroup) - (zeroLoc - chart.BarS.YMin) * yScale * direction
                     End Select
                     'Store axis locations for connect feature
                     If Not chart.BarS.Y(dataIndex) = -1.7E+308 Then
@@ -288,7 +288,7 @@ Partial Module BarChartRenderer
                                 If chart.NumExtensionLines > 0 Then
                                     ' Only the first extension line is ever used as a base.
                                     stackExtValue = PlotFormFactory.UnscaleValue(chart.ExtensionLines(1).Value, chart.Axis(chart.Meta.LoNum).Scale, chart.Axis(chart.Meta.LoNum).LogBaseId) 'where to draw
-                                    baseLoc = chart.Meta.AxisLoc(chart.Meta.LoGrp) - (stackExtValue - chart.BarS.YMin) * yScale * direction
+                                    baseLoc = chart.Meta.AxisLoc(chart.Meta.LowGroup) - (stackExtValue - chart.BarS.YMin) * yScale * direction
                                     baseValue = chart.ExtensionLines(1).Value 'make bottom column
                                 Else
                                     baseLoc = zeroLoc : baseValue = chart.BarS.YMin
@@ -306,7 +306,7 @@ Partial Module BarChartRenderer
                                 ' only when CustomExtendLine is not No.
                                 If Not chart.CustomExtendLine = ZENDEZO.Enums._CustomExtendLine.No Then
                                     extValue = PlotFormFactory.UnscaleValue(chart.ExtensionLines(1).Value, chart.Axis(chart.Meta.LoNum).Scale, chart.Axis(chart.Meta.LoNum).LogBaseId) 'where to draw
-                                    baseLoc = chart.Meta.AxisLoc(chart.Meta.LoGrp) - (extValue - chart.BarS.YMin) * yScale * direction
+                                    baseLoc = chart.Meta.AxisLoc(chart.Meta.LowGroup) - (extValue - chart.BarS.YMin) * yScale * direction
                                     baseValue = chart.ExtensionLines(1).Value 'make bottom column
                                 Else
                                     baseLoc = zeroLoc : baseValue = chart.BarS.YMin
@@ -318,9 +318,9 @@ Partial Module BarChartRenderer
                     'Draw fills and symbols
                     If drawStep = 12 Then
                         If isPositive Then
-                            barTop = chart.Meta.AxisLoc(chart.Meta.LoGrp) - (posSum - chart.BarS.YMin) * yScale * direction
+                            barTop = chart.Meta.AxisLoc(chart.Meta.LowGroup) - (posSum - chart.BarS.YMin) * yScale * direction
                         Else
-                            barTop = chart.Meta.AxisLoc(chart.Meta.LoGrp) - (negSum - chart.BarS.YMin) * yScale * direction
+                            barTop = chart.Meta.AxisLoc(chart.Meta.LowGroup) - (negSum - chart.BarS.YMin) * yScale * direction
                         End If
                         LegendDrawing.ComputeBarPositions(barLeft, barRight, 0, chart.NumObjects, chart.ObjOrder(drawStep), chart.BarS.PercentWidth, 0, fillLeft, fillRight, fillCenter)
                         Select Case chart.BarS.BarOrDot
@@ -367,9 +367,9 @@ Partial Module BarChartRenderer
                     End If
                     If drawStep = 13 Then
                         If isPositive Then
-                            borderTop = chart.Meta.AxisLoc(chart.Meta.LoGrp) - (posSum - chart.BarS.YMin) * yScale * direction
+                            borderTop = chart.Meta.AxisLoc(chart.Meta.LowGroup) - (posSum - chart.BarS.YMin) * yScale * direction
                         Else
-                            borderTop = chart.Meta.AxisLoc(chart.Meta.LoGrp) - (negSum - chart.BarS.YMin) * yScale * direction
+                            borderTop = chart.Meta.AxisLoc(chart.Meta.LowGroup) - (negSum - chart.BarS.YMin) * yScale * direction
                         End If
                         LegendDrawing.ComputeBarPositions(barLeft, barRight, 0, chart.NumObjects, chart.ObjOrder(drawStep), chart.BarS.PercentWidth, 0, borderLeft, borderRight, borderCenter)
                         Select Case chart.BarS.BarOrDot
@@ -474,25 +474,25 @@ Partial Module BarChartRenderer
             value As Double, inRange As Boolean,
             grp As Integer, item As Integer
 
-        If chart.PlotData.N < 1 Then Exit Sub
+        If chart.PlotData.PointCount < 1 Then Exit Sub
         xRange = Math.Abs(chart.BarS.XMax - chart.BarS.XMin)
         If xRange <= 0 Then xRange = 1
         xScale = Math.Abs(chart.Meta.AxisLoc(chart.Meta.HiNum) - chart.Meta.AxisLoc(chart.Meta.LoNum)) / xRange
         yRange = Math.Abs(chart.BarS.YMax - chart.BarS.YMin)
         If yRange <= 0 Then yRange = 1
-        yScale = Math.Abs(chart.Meta.AxisLoc(chart.Meta.HiGrp) - chart.Meta.AxisLoc(chart.Meta.LoGrp)) / yRange
+        yScale = Math.Abs(chart.Meta.AxisLoc(chart.Meta.HighGroup) - chart.Meta.AxisLoc(chart.Meta.LowGroup)) / yRange
         ReDim groupOffsets(chart.BoxData.NumGrp1s)
         For grp = 1 To chart.BoxData.NumGrp1s
-            groupOffsets(grp) = chart.Axis(chart.Meta.LoGrp).Ref.RefValue(grp) - chart.Axis(chart.Meta.HiGrp).Ref.Minimum
+            groupOffsets(grp) = chart.Axis(chart.Meta.LowGroup).Ref.RefValue(grp) - chart.Axis(chart.Meta.HighGroup).Ref.Minimum
         Next grp
         If chart.Meta.Rotated Then direction = -1 Else direction = 1
-        For item = 1 To chart.PlotData.N
+        For item = 1 To chart.PlotData.PointCount
             grp1 = plotArray(item).Grp1 : grp2 = plotArray(item).Grp2
             value = chart.BarS.Y(item)
             If chart.Meta.Rotated Then symbolX = chart.Meta.AxisLoc(chart.Meta.LoNum) - groupOffsets(grp1) * xScale Else symbolX = chart.Meta.AxisLoc(chart.Meta.LoNum) + groupOffsets(grp1) * xScale
             ' Uses the same value-to-pixel mapping as the bars, with the raw value rather than a
             ' stacked total.
-            symbolY = chart.Meta.AxisLoc(chart.Meta.LoGrp) - (value - chart.BarS.YMin) * yScale * direction
+            symbolY = chart.Meta.AxisLoc(chart.Meta.LowGroup) - (value - chart.BarS.YMin) * yScale * direction
             inRange = value >= chart.Axis(chart.Meta.LoNum).Ref.Minimum And value <= chart.Axis(chart.Meta.LoNum).Ref.Maximum
             If drawStep = 12 Then
                 If chart.BarS.ShowSymbol Then
@@ -518,12 +518,12 @@ Partial Module BarChartRenderer
         Dim item As Integer
         'Load plot data
         With chart
-            .BarS.N = .PlotData.N
+            .BarS.N = .PlotData.PointCount
             .BarS.NumGroups = .PlotData.NumGroups
             .BarS.YMin = .Axis(.Meta.LoNum).Ref.Minimum
             .BarS.YMax = .Axis(.Meta.LoNum).Ref.Maximum
-            .BarS.XMin = .Axis(.Meta.LoGrp).Ref.Minimum
-            .BarS.XMax = .Axis(.Meta.LoGrp).Ref.Maximum
+            .BarS.XMin = .Axis(.Meta.LowGroup).Ref.Minimum
+            .BarS.XMax = .Axis(.Meta.LowGroup).Ref.Maximum
             .BarS.NumGroupsActive = .BarS.NumGroups
             ReDim .BarS.Y(.BarS.N)
             For item = 1 To .BarS.N

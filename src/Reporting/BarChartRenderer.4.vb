@@ -531,10 +531,10 @@ Namespace Reporting
             ' the iX intercept and slope between the two vertical axis lines, and top and bottom
             ' with the iY ones between the horizontal lines.
             With chart
-                .Meta.AxisExactLoc(iLeft) = ChartRenderer2.ResolveAxisOffset(.Axis(axLeft).CrossesAxis, .Axis(axLeft).ScaleOpposite, .Axis(axLeft).LogBaseIdOpposite, .Meta.AxisLineLoc(iLeft), .Meta.AxisLineLoc(iRight), .Meta.Intercept(.Meta.iX), .Meta.Slope(.Meta.iX))
-                .Meta.AxisExactLoc(iRight) = ChartRenderer2.ResolveAxisOffset(.Axis(axRight).CrossesAxis, .Axis(axRight).ScaleOpposite, .Axis(axRight).LogBaseIdOpposite, .Meta.AxisLineLoc(iRight), .Meta.AxisLineLoc(iLeft), .Meta.Intercept(.Meta.iX), .Meta.Slope(.Meta.iX))
-                .Meta.AxisExactLoc(iTop) = ChartRenderer2.ResolveAxisOffset(.Axis(axTop).CrossesAxis, .Axis(axTop).ScaleOpposite, .Axis(axTop).LogBaseIdOpposite, .Meta.AxisLineLoc(iTop), .Meta.AxisLineLoc(iBottom), .Meta.Intercept(.Meta.iY), .Meta.Slope(.Meta.iY))
-                .Meta.AxisExactLoc(iBottom) = ChartRenderer2.ResolveAxisOffset(.Axis(axBottom).CrossesAxis, .Axis(axBottom).ScaleOpposite, .Axis(axBottom).LogBaseIdOpposite, .Meta.AxisLineLoc(iBottom), .Meta.AxisLineLoc(iTop), .Meta.Intercept(.Meta.iY), .Meta.Slope(.Meta.iY))
+                .Meta.AxisExactLoc(iLeft) = ChartRenderer2.ResolveAxisOffset(.Axis(axLeft).CrossesAxis, .Axis(axLeft).ScaleOpposite, .Axis(axLeft).LogBaseIdOpposite, .Meta.AxisLineLoc(iLeft), .Meta.AxisLineLoc(iRight), .Meta.Intercept(.Meta.XAxisIndex), .Meta.Slope(.Meta.XAxisIndex))
+                .Meta.AxisExactLoc(iRight) = ChartRenderer2.ResolveAxisOffset(.Axis(axRight).CrossesAxis, .Axis(axRight).ScaleOpposite, .Axis(axRight).LogBaseIdOpposite, .Meta.AxisLineLoc(iRight), .Meta.AxisLineLoc(iLeft), .Meta.Intercept(.Meta.XAxisIndex), .Meta.Slope(.Meta.XAxisIndex))
+                .Meta.AxisExactLoc(iTop) = ChartRenderer2.ResolveAxisOffset(.Axis(axTop).CrossesAxis, .Axis(axTop).ScaleOpposite, .Axis(axTop).LogBaseIdOpposite, .Meta.AxisLineLoc(iTop), .Meta.AxisLineLoc(iBottom), .Meta.Intercept(.Meta.YAxisIndex), .Meta.Slope(.Meta.YAxisIndex))
+                .Meta.AxisExactLoc(iBottom) = ChartRenderer2.ResolveAxisOffset(.Axis(axBottom).CrossesAxis, .Axis(axBottom).ScaleOpposite, .Axis(axBottom).LogBaseIdOpposite, .Meta.AxisLineLoc(iBottom), .Meta.AxisLineLoc(iTop), .Meta.Intercept(.Meta.YAxisIndex), .Meta.Slope(.Meta.YAxisIndex))
             End With
 
 

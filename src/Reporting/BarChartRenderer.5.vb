@@ -455,7 +455,7 @@ Partial Module BarChartRenderer
             Return False
         End If
         Dim crosses As Object
-        With chart.Axis(chart.Meta.LoGrp)
+        With chart.Axis(chart.Meta.LowGroup)
             If .Line.Active <> 0 Then
                 If IsNumeric(.CrossesAxis) Then
                     crosses = .CrossesAxis
@@ -466,13 +466,13 @@ Partial Module BarChartRenderer
                     If crossValue = lineValue Then result = False
                 ElseIf lineValue = axisMin Then
                     ' A line at the axis minimum stays visible only if the opposite axis extends.
-                    If chart.Meta.iExtend(chart.Meta.HiGrp) = 0 Then result = False
+                    If chart.Meta.iExtend(chart.Meta.HighGroup) = 0 Then result = False
                 ElseIf lineValue < axisMin Then
                     result = False
                 End If
             End If
         End With
-        With chart.Axis(chart.Meta.HiGrp)
+        With chart.Axis(chart.Meta.HighGroup)
             ' Once result is False, it stays False. An inactive high axis leaves it unchanged.
             If .Line.Active = 0 Then Return result
             If IsNumeric(.CrossesAxis) Then
@@ -481,7 +481,7 @@ Partial Module BarChartRenderer
                 .CrossesAxis = CStr(crosses)
                 If crossValue = lineValue Then result = False
             ElseIf lineValue = axisMax Then
-                If chart.Meta.iExtend(chart.Meta.LoGrp) = 0 Then result = False
+                If chart.Meta.iExtend(chart.Meta.LowGroup) = 0 Then result = False
             ElseIf lineValue > axisMax Then
                 result = False
             End If

@@ -126,7 +126,7 @@ Partial Module BarChartRenderer
             For I = 0 To NumOrder
                 K += 1 : Order(I) = CInt(NumberParser2.ParseNumericText(SubParameters(K)))
             Next I
-            K += 1 : PlotData.DecodeAllParameters(SubParameters(K))
+            K += 1 : PlotData.Parse(SubParameters(K))
             K += 1 : ExtraSymbols.Deserialize(SubParameters(K))
             ' A value that cannot be converted falls back to 0.
             K += 1 : Xfactor = SpecialFunctions.ToDoubleValue(NumberParser2.ParseNumericText(SubParameters(K)), 0)

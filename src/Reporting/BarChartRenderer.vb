@@ -20,7 +20,7 @@ Partial Module BarChartRenderer
 
         e.MFName = d.SPL.MetaFileName
         e.Meta.InitializeAxes(e.PlotData.Orientation)
-        e.PlotData.Reset()
+        e.PlotData.AllocateArrays()
 
         AxisHelper.InitializeAxisLabels(e.Axis, d.SPL.Labels)
 
@@ -219,7 +219,7 @@ Partial Module BarChartRenderer
                         End With
                     Next
 
-                    e.PlotData.N = k
+                    e.PlotData.PointCount = k
                     ' With no rows, XX and YY are still their default 0. Both ranges become 0..1,
                     ' so neither axis has zero width.
                     If k = 0 Then
@@ -283,7 +283,7 @@ Partial Module BarChartRenderer
                     ' why the extension-line stretch and AdjustBarFillBounds are repeated
                     ' afterwards.
                     If DoTrim Then
-                        Call ScaleDataRange(e.PlotData.N, d.SPL.NumGrp1s, YW2, YW3, e.BoxData.Sum, e.BoxData.NegSum, e.Axis(e.Meta.LoNum), XYData, e.BarS.Stack)
+                        Call ScaleDataRange(e.PlotData.PointCount, d.SPL.NumGrp1s, YW2, YW3, e.BoxData.Sum, e.BoxData.NegSum, e.Axis(e.Meta.LoNum), XYData, e.BarS.Stack)
 
                         If e.NumExtensionLines > 0 AndAlso e.CustomExtendLine Then
                             If YW3 < e.ExtensionLines(1).Value Then YW3 = e.ExtensionLines(1).Value

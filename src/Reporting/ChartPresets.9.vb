@@ -25,7 +25,7 @@ Partial Module ChartPresets
 				Legend.InitializeMargins()
 				Labs.Clear()
 				InitializePlotFrame(PD)
-				Meta.Clear()
+				Meta.AllocateArrays()
 				i = i + 1
 				' Fields are read from s(1) onward, and s(0) is never read. The read order must
 				' match Serialize field for field. The full count is 34 + NumOrder + NumLines +
@@ -67,7 +67,7 @@ Partial Module ChartPresets
 				i = i + 1
 				Legend.LoadLegend(3, s(i), 17)
 				i = i + 1
-				Meta.Parse(s(i))
+				Meta.Deserialize(s(i))
 				ReDim Order(NumOrder)
 				' Order holds NumOrder+1 entries (0 To NumOrder), while Line and PlotLines below
 				' use only 1 To their count, leaving index 0 unused.

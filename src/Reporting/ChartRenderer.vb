@@ -41,7 +41,7 @@ Namespace Reporting
 			' Set variables according to orientation 
 			pBarChart.Meta.InitializeAxes(pBarChart.PlotData.Orientation)
 			' Initialize data values to zero 
-			pBarChart.PlotData.ClearValues()
+			pBarChart.PlotData.AllocateArrays()
 			' Set array for labels 
 			AxisHelper.InitializeAxisLabels(pBarChart.Axis, VBoxPlotIn.SPL.Labels)
 
@@ -237,7 +237,7 @@ Namespace Reporting
 					pBarChart.PlotData.NumGroups = NumGroup
 					VBoxPlotIn.SPL.NumGroups = NumGroup
 					VBoxPlotIn.SPL.NumGrp1s = NumGroup
-					pBarChart.PlotData.N = NumGroup
+					pBarChart.PlotData.PointCount = NumGroup
 					ReDim TempLabels(VBoxPlotIn.SPL.NumRows)
 
 					For IRow = 1 To VBoxPlotIn.SPL.NumRows
@@ -326,7 +326,7 @@ Namespace Reporting
 							YTotal = SpecialFunctions.Add(pBarChart.BoxData.Sum(pBarChart.BoxData.NumGrp1s, 0), pBarChart.BoxData.Sum(1, 0))
 					End Select
 					YMin = 0
-					If IsYLog Then AxisWindowAutoscaleMinMax(pBarChart.PlotData.N, VBoxPlotIn.SPL.NumGrp1s, YMin, YTotal, MidGap, pBarChart.BoxData.Sum, pBarChart.Axis(pBarChart.Meta.LoNum), GPlotArray, pBarChart.BarS.Stack, pBarChart.AxisScale)
+					If IsYLog Then AxisWindowAutoscaleMinMax(pBarChart.PlotData.PointCount, VBoxPlotIn.SPL.NumGrp1s, YMin, YTotal, MidGap, pBarChart.BoxData.Sum, pBarChart.Axis(pBarChart.Meta.LoNum), GPlotArray, pBarChart.BarS.Stack, pBarChart.AxisScale)
 					' With no bars, the axes get a unit span from the last transformed values, so
 					' axis scaling never receives an empty range.
 					If NumGroup = 0 Then
@@ -790,7 +790,7 @@ Namespace Reporting
 			Dim LineMinMax As LegendStructures.XYMinMaxType
 
 			' With no bars there is nothing to draw.
-			If pBarChart.PlotData.N < 1 Then Exit Sub
+			If pBarChart.PlotData.PointCount < 1 Then Exit Sub
 
 			Dim GroupWidth As Integer
 			Dim Connect(,) As LegendStructures.Connect0Structure
@@ -1287,7 +1287,7 @@ Namespace Reporting
 		''' Copies counts and number and group axis limits into BarS before the bars are drawn.
 		''' </summary>
 		Private Sub PrepareBarValues(ByRef d As BarChartRenderer.BarChartStructure, ByVal e() As LegendStructures.PlotArrayType)
-			d.BarS.N = d.PlotData.N
+			d.BarS.N = d.PlotData.PointCount
 			d.BarS.NumGroups = d.PlotData.NumGroups
 			d.BarS.YMin = d.Axis(d.Meta.LoNum).Ref.Minimum
 
@@ -1299,28 +1299,28 @@ Namespace Reporting
 			d.BarS.NumGroupsActive = d.BarS.NumGroups
 
 			Dim iDimActive() As Integer
-			Dim YOldActive(d.PlotData.N) As Double
-			ReDim iDimActive(d.PlotData.N)
+			Dim YOldActive(d.PlotData.PointCount) As Double
+			ReDim iDimActive(d.PlotData.PointCount)
 			Dim IRow, JGrp2 As Integer
 
 			' The plotted heights go back through the axis scale transform before sorting, so
 			' BarS.Y holds values in data units.
-			For IRow = 1 To d.PlotData.N
+			For IRow = 1 To d.PlotData.PointCount
 				YOldActive(IRow) = PlotFormFactory.UnscaleValue(e(IRow).Y, d.Axis(d.Meta.LoNum).Scale, d.Axis(d.Meta.LoNum).LogBaseId)
 			Next
-			ArraySorter.ArgSortDoubles(d.PlotData.N, YOldActive, iDimActive)
+			ArraySorter.ArgSortDoubles(d.PlotData.PointCount, YOldActive, iDimActive)
 
 			ReDim d.BarS.Y(d.BarS.N)
 			' BarS.Y is indexed by sort position. The descending branch reads the ascending
 			' ranking backwards, so the tallest bar comes first.
 			If d.SortOrder = Enums._SortOrder.Ascending Then
-				For IRow = 1 To d.PlotData.N
+				For IRow = 1 To d.PlotData.PointCount
 					d.BarS.Y(IRow) = YOldActive(iDimActive(IRow))
 				Next IRow
 			Else
 				IRow = 0
 				' biggest height first 
-				For JGrp2 = d.PlotData.N To 1 Step -1
+				For JGrp2 = d.PlotData.PointCount To 1 Step -1
 					IRow += 1
 					d.BarS.Y(IRow) = YOldActive(iDimActive(JGrp2))
 				Next

@@ -421,7 +421,7 @@ Module ChartRenderer2
             ' at 0 or below, radius stays 0.
             If barTemplate.BarWidth.Type = 0 Then
                 radius = barTemplate.BarWidth.Amount / 2
-            ElseIf plot.PD.N > 0 Then
+            ElseIf plot.PD.PointCount > 0 Then
                 ' orientation 1 measures the vertical span from AxisLoc(3) to AxisLoc(2); any
                 ' other value measures the horizontal span.
                 If orientation = 1 Then
@@ -429,7 +429,7 @@ Module ChartRenderer2
                 Else
                     axisLength = System.Math.Abs(plot.Meta.AxisLoc(1) - plot.Meta.AxisLoc(0))
                 End If
-                radius = axisLength * (1 - barTemplate.BarWidth.Amount / 100) / (1 + plot.PD.N)
+                radius = axisLength * (1 - barTemplate.BarWidth.Amount / 100) / (1 + plot.PD.PointCount)
             End If
             Dim first As Integer = 1
             For index As Integer = first To groupCount

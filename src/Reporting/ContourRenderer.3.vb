@@ -570,10 +570,10 @@ Partial Module ContourRenderer
         d.Legend.Left = d.Legend.Left + d.Legend.ShiftH
 
         'Find the exact axis locations
-        d.Meta.AxisExactLoc(0) = ChartRenderer2.ResolveAxisOffset(d.Axis(0).CrossesAxis, d.Axis(0).ScaleOpposite, d.Axis(0).LogBaseIdOpposite, d.Meta.AxisLineLoc(0), d.Meta.AxisLineLoc(1), d.Meta.Intercept(d.Meta.iX), d.Meta.Slope(d.Meta.iX))
-        d.Meta.AxisExactLoc(1) = ChartRenderer2.ResolveAxisOffset(d.Axis(1).CrossesAxis, d.Axis(1).ScaleOpposite, d.Axis(1).LogBaseIdOpposite, d.Meta.AxisLineLoc(1), d.Meta.AxisLineLoc(0), d.Meta.Intercept(d.Meta.iX), d.Meta.Slope(d.Meta.iX))
-        d.Meta.AxisExactLoc(2) = ChartRenderer2.ResolveAxisOffset(d.Axis(2).CrossesAxis, d.Axis(2).ScaleOpposite, d.Axis(2).LogBaseIdOpposite, d.Meta.AxisLineLoc(2), d.Meta.AxisLineLoc(3), d.Meta.Intercept(d.Meta.iY), d.Meta.Slope(d.Meta.iY))
-        d.Meta.AxisExactLoc(3) = ChartRenderer2.ResolveAxisOffset(d.Axis(3).CrossesAxis, d.Axis(3).ScaleOpposite, d.Axis(3).LogBaseIdOpposite, d.Meta.AxisLineLoc(3), d.Meta.AxisLineLoc(2), d.Meta.Intercept(d.Meta.iY), d.Meta.Slope(d.Meta.iY))
+        d.Meta.AxisExactLoc(0) = ChartRenderer2.ResolveAxisOffset(d.Axis(0).CrossesAxis, d.Axis(0).ScaleOpposite, d.Axis(0).LogBaseIdOpposite, d.Meta.AxisLineLoc(0), d.Meta.AxisLineLoc(1), d.Meta.Intercept(d.Meta.XAxisIndex), d.Meta.Slope(d.Meta.XAxisIndex))
+        d.Meta.AxisExactLoc(1) = ChartRenderer2.ResolveAxisOffset(d.Axis(1).CrossesAxis, d.Axis(1).ScaleOpposite, d.Axis(1).LogBaseIdOpposite, d.Meta.AxisLineLoc(1), d.Meta.AxisLineLoc(0), d.Meta.Intercept(d.Meta.XAxisIndex), d.Meta.Slope(d.Meta.XAxisIndex))
+        d.Meta.AxisExactLoc(2) = ChartRenderer2.ResolveAxisOffset(d.Axis(2).CrossesAxis, d.Axis(2).ScaleOpposite, d.Axis(2).LogBaseIdOpposite, d.Meta.AxisLineLoc(2), d.Meta.AxisLineLoc(3), d.Meta.Intercept(d.Meta.YAxisIndex), d.Meta.Slope(d.Meta.YAxisIndex))
+        d.Meta.AxisExactLoc(3) = ChartRenderer2.ResolveAxisOffset(d.Axis(3).CrossesAxis, d.Axis(3).ScaleOpposite, d.Axis(3).LogBaseIdOpposite, d.Meta.AxisLineLoc(3), d.Meta.AxisLineLoc(2), d.Meta.Intercept(d.Meta.YAxisIndex), d.Meta.Slope(d.Meta.YAxisIndex))
 
     End Sub
 

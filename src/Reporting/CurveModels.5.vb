@@ -63,7 +63,7 @@ Partial Module CurveModels
     Dim X1 As Double, X2 As Double, Y1 As Double, Y2 As Double
 
     SPT.Meta.InitializeAxes(SPT.PD.Orientation)
-    SPT.PD.SetRows()
+    SPT.PD.AllocateArrays()
     SPT.PlotSubType = SPIT.ScatterParms.PlotSubType
 
     ' ShowAlpha 0 sets both flags to 1 and ShowAlpha 1 clears them; other values leave them as
@@ -525,8 +525,8 @@ Partial Module CurveModels
           End Select
         End If
 
-        SPT.PD.N = TX
-        SPT.PD.LogScale(SPT.PD.iX) = SPT.Axis(2).Scale
+        SPT.PD.PointCount = TX
+        SPT.PD.LogScale(SPT.PD.IndexX) = SPT.Axis(2).Scale
         SPT.Axis(2).Ref.DataMax = Xmax
         SPT.Axis(2).Ref.DataMin = XMin
         SPT.Axis(3).Ref.DataMax = Xmax
@@ -795,7 +795,7 @@ Partial Module CurveModels
         SPT.Axis(1).Ref.DataMin = YMin
 
         Call AxisScaling.SetAxisLines(SPT)
-        SPT.PD.LogScale(SPT.PD.iY) = SPT.Axis(0).Scale
+        SPT.PD.LogScale(SPT.PD.IndexY) = SPT.Axis(0).Scale
 
         Call PlotFormFactory.ApplyAxisScale(SPT.Axis(0), SPT.Axis(1), _
         YMin, YMax, False)

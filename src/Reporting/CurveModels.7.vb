@@ -36,7 +36,7 @@ Partial Module CurveModels
         ' Forced to at least 1 so that group 1 always exists in the style arrays, because a point
         ' with Group 0 is drawn as group 1.
         NumGroups = Plot.PD.NumGroups
-        NumPoints = Plot.PD.N
+        NumPoints = Plot.PD.PointCount
         If NumGroups < 1 Then
             NumGroups = 1
         End If

@@ -767,7 +767,7 @@ Friend Module DendrogramRenderer
         '       Default values for parameters
         '
         Dendro.Meta.InitializeAxes(Dendro.PlotData.Orientation)
-        Dendro.PlotData.ResetArrays()
+        Dendro.PlotData.AllocateArrays()
 
         '     Set axis labels to default string
         '
@@ -908,7 +908,7 @@ Friend Module DendrogramRenderer
                 AxisScaling.SetAxisSideFlags(Dendro.Axis(Dendro.Meta.LowGroup).Line.Active, Dendro.Axis(Dendro.Meta.LowGroup).Ref.Active, Dendro.Meta.ShowAxis(Dendro.Meta.LoNum), Dendro.Meta.ShowAxis(Dendro.Meta.HiNum))
                 AxisScaling.SetAxisSideFlags(Dendro.Axis(Dendro.Meta.LoNum).Line.Active, Dendro.Axis(Dendro.Meta.LoNum).Ref.Active, Dendro.Meta.ShowAxis(Dendro.Meta.LowGroup), Dendro.Meta.ShowAxis(Dendro.Meta.HighGroup))
 
-                Dendro.PlotData.N = DData.NumRows
+                Dendro.PlotData.PointCount = DData.NumRows
                 Dendro.PlotData.LogScale(x) = Dendro.Axis(Dendro.Meta.HighGroup).Scale
                 Dendro.PlotData.LogScale(y) = Dendro.Axis(Dendro.Meta.LoNum).Scale
 
@@ -1246,7 +1246,7 @@ Friend Module DendrogramRenderer
         '
         '     N           - Number of lines on plot
         '
-        If Dendro.PlotData.N < 2 Then
+        If Dendro.PlotData.PointCount < 2 Then
             Exit Sub
         End If
         Dim i As Integer

@@ -19,7 +19,7 @@ Partial Module ForestPlotRenderer
         End If
         plot.MFName = plotIn.SPL.MetaFileName
         plot.Meta.InitializeAxes(plot.PlotData.Orientation)
-        plot.PlotData.InitializeDefaults()
+        plot.PlotData.AllocateArrays()
         AxisHelper.AssignAxisLabels(plot.Axis, plotIn.SPL.Labels)
         Dim sideBottom As Integer = 3, xIndex As Integer, yIndex As Integer, sideTop As Integer = 2, metaImage As System.Drawing.Imaging.Metafile
         Dim points() As ForestPlotRenderer.ForestPlotArrayType
@@ -405,7 +405,7 @@ Partial Module ForestPlotRenderer
                 ReDim Preserve points(numRows)
                 AxisScaling.SetAxisSideFlags(plot.Axis(plot.Meta.LowGroup).Line.Active, plot.Axis(plot.Meta.LowGroup).Ref.Active, plot.Meta.ShowAxis(plot.Meta.LoNum), plot.Meta.ShowAxis(plot.Meta.HiNum))
                 AxisScaling.SetAxisSideFlags(plot.Axis(plot.Meta.LoNum).Line.Active, plot.Axis(plot.Meta.LoNum).Ref.Active, plot.Meta.ShowAxis(plot.Meta.LowGroup), plot.Meta.ShowAxis(plot.Meta.HighGroup))
-                plot.PlotData.N = numRows
+                plot.PlotData.PointCount = numRows
                 plot.PlotData.LogScale(xIndex) = plot.Axis(plot.Meta.HighGroup).Scale
                 plot.PlotData.LogScale(yIndex) = plot.Axis(plot.Meta.LoNum).Scale
                 PlotFormFactory.ApplyAxisScale(plot.Axis(plot.Meta.HighGroup), plot.Axis(plot.Meta.LowGroup), xMin, xMax, False)

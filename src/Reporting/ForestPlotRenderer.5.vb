@@ -446,13 +446,13 @@ Namespace Reporting
             ' against Y. Each call passes its own line location before the opposite one.
             With d.Meta
                 .AxisExactLoc(iLeft) = ChartRenderer2.ResolveAxisOffset(d.Axis(leftAxis).CrossesAxis, d.Axis(leftAxis).ScaleOpposite, _
-                        d.Axis(leftAxis).LogBaseIdOpposite, .AxisLineLoc(iLeft), .AxisLineLoc(iRight), .Intercept(.iX), .Slope(.iX))
+                        d.Axis(leftAxis).LogBaseIdOpposite, .AxisLineLoc(iLeft), .AxisLineLoc(iRight), .Intercept(.XAxisIndex), .Slope(.XAxisIndex))
                 .AxisExactLoc(iRight) = ChartRenderer2.ResolveAxisOffset(d.Axis(rightAxis).CrossesAxis, d.Axis(rightAxis).ScaleOpposite, _
-                        d.Axis(rightAxis).LogBaseIdOpposite, .AxisLineLoc(iRight), .AxisLineLoc(iLeft), .Intercept(.iX), .Slope(.iX))
+                        d.Axis(rightAxis).LogBaseIdOpposite, .AxisLineLoc(iRight), .AxisLineLoc(iLeft), .Intercept(.XAxisIndex), .Slope(.XAxisIndex))
                 .AxisExactLoc(iTop) = ChartRenderer2.ResolveAxisOffset(d.Axis(topAxis).CrossesAxis, d.Axis(topAxis).ScaleOpposite, _
-                        d.Axis(topAxis).LogBaseIdOpposite, .AxisLineLoc(iTop), .AxisLineLoc(iBottom), .Intercept(.iY), .Slope(.iY))
+                        d.Axis(topAxis).LogBaseIdOpposite, .AxisLineLoc(iTop), .AxisLineLoc(iBottom), .Intercept(.YAxisIndex), .Slope(.YAxisIndex))
                 .AxisExactLoc(iBottom) = ChartRenderer2.ResolveAxisOffset(d.Axis(bottomAxis).CrossesAxis, d.Axis(bottomAxis).ScaleOpposite, _
-                        d.Axis(bottomAxis).LogBaseIdOpposite, .AxisLineLoc(iBottom), .AxisLineLoc(iTop), .Intercept(.iY), .Slope(.iY))
+                        d.Axis(bottomAxis).LogBaseIdOpposite, .AxisLineLoc(iBottom), .AxisLineLoc(iTop), .Intercept(.YAxisIndex), .Slope(.YAxisIndex))
             End With
         End Sub
 

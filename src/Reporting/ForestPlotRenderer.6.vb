@@ -12,13 +12,13 @@ Namespace Reporting
 
 			Dim i As Integer
 
-			ReDim SortedY(PD.PlotData.N)
-			ReDim SortedYLo(PD.PlotData.N)
-			ReDim SortedYHi(PD.PlotData.N)
-			ReDim IY(PD.PlotData.N)
-			ReDim Grp(PD.PlotData.N)
+			ReDim SortedY(PD.PlotData.PointCount)
+			ReDim SortedYLo(PD.PlotData.PointCount)
+			ReDim SortedYHi(PD.PlotData.PointCount)
+			ReDim IY(PD.PlotData.PointCount)
+			ReDim Grp(PD.PlotData.PointCount)
 
-			For i = 1 To PD.PlotData.N
+			For i = 1 To PD.PlotData.PointCount
 				' Values are unscaled with the numeric axis scale, so sorting and averaging happen
 				' in data units, not axis units.
 				SortedY(i) = PlotFormFactory.UnscaleValue(PA(S(i)).Y, PD.Axis(PD.Meta.LoNum).Scale, PD.Axis(PD.Meta.LoNum).LogBaseId)
@@ -27,21 +27,21 @@ Namespace Reporting
 			Next i
 
 			' Create IY array
-			ArraySorter.ArgSortDoubles(PD.PlotData.N, SortedY, IY)
+			ArraySorter.ArgSortDoubles(PD.PlotData.PointCount, SortedY, IY)
 
 			' Grp follows the sort order in IY, so Grp(i) is the group of the i-th sorted point
 			' and lines up with IY(i) in ComputeGroupSummaries.
-			For i = 1 To PD.PlotData.N
+			For i = 1 To PD.PlotData.PointCount
 				Grp(i) = PA(IY(i)).Group
 			Next i
 
 			' Load the static plot data
-			PD.BarS.N = PD.PlotData.N
+			PD.BarS.N = PD.PlotData.PointCount
 			PD.BarS.NumGroups = PD.PlotData.NumGroups
 			PD.BarS.YMin = PD.Axis(PD.Meta.LoNum).Ref.Minimum
 			PD.BarS.YMax = PD.Axis(PD.Meta.LoNum).Ref.Maximum
-			PD.BarS.XMin = PD.Axis(PD.Meta.LoGrp).Ref.Minimum
-			PD.BarS.XMax = PD.Axis(PD.Meta.LoGrp).Ref.Maximum
+			PD.BarS.XMin = PD.Axis(PD.Meta.LowGroup).Ref.Minimum
+			PD.BarS.XMax = PD.Axis(PD.Meta.LowGroup).Ref.Maximum
 
 			PD.BarS.NumGroupsActive = PD.BarS.NumGroups
 			' Sized by group count, one summary per group. Percentile is set to 1 for every group
@@ -87,7 +87,7 @@ Namespace Reporting
 			Dim LineLeft, LineRight, LineCenter, SumInner, SumOuter, SumLow, LSyx, LineDir As Integer
 
 			' With fewer than two points nothing is drawn.
-			If PD.PlotData.N < 2 Then Exit Sub
+			If PD.PlotData.PointCount < 2 Then Exit Sub
 			Xr0 = Math.Abs(PD.BarS.XMax - PD.BarS.XMin)
 			If Xr0 = 0 Then Xr0 = 1
 			XR = PD.BoxData.NumGrp1s
@@ -101,18 +101,18 @@ Namespace Reporting
 			If Yr0 <= 0 Then Yr0 = 1
 			' Pixels per data unit on the value axis, used by every value-to-pixel conversion
 			' below.
-			Yrg = Math.Abs(PD.Meta.AxisLoc(PD.Meta.HiGrp) - PD.Meta.AxisLoc(PD.Meta.LoGrp)) / Yr0
+			Yrg = Math.Abs(PD.Meta.AxisLoc(PD.Meta.HighGroup) - PD.Meta.AxisLoc(PD.Meta.LowGroup)) / Yr0
 			BarWidthY = Math.Abs((PD.Meta.AxisLoc(PD.Meta.HiNum) - PD.Meta.AxisLoc(PD.Meta.LoNum))) / Xr0
 			ReDim GapY(PD.BoxData.NumGrp1s)
 			' Start offset of each level, counted in subgroup steps. Example: IS = {3, 2} with a
 			' minimum of 0 gives GapY(1) = 1 and GapY(2) = 4, so each level starts after the
 			' subgroups of the level before.
-			GapY(1) = 1 - PD.Axis(PD.Meta.HiGrp).Ref.Minimum
+			GapY(1) = 1 - PD.Axis(PD.Meta.HighGroup).Ref.Minimum
 			IColor = 1
 			If PD.BoxData.NumGrp1s > 1 Then
 				For K = 2 To PD.BoxData.NumGrp1s
 					IColor = IColor + [IS](K - 1)
-					GapY(K) = IColor - PD.Axis(PD.Meta.HiGrp).Ref.Minimum
+					GapY(K) = IColor - PD.Axis(PD.Meta.HighGroup).Ref.Minimum
 				Next K
 			End If
 
@@ -168,14 +168,14 @@ Namespace Reporting
 					' When rotated, the position is mirrored between the two numeric axis ends.
 					If PD.Meta.Rotated = True Then NSites = CInt(PD.Meta.AxisLoc(PD.Meta.HiNum) - BarLoc + PD.Meta.AxisLoc(PD.Meta.LoNum)) Else NSites = CInt(BarLoc)
 					X2 = NSites
-					YTopLoc = CInt(PD.Meta.AxisLoc(PD.Meta.LoGrp) - (PD.BarS.YMax - PD.BarS.YMin) * Yrg * AxisSf)
-					YBaseLoc = CInt(PD.Meta.AxisLoc(PD.Meta.LoGrp) - (PD.BarS.YMin - PD.BarS.YMin) * Yrg * AxisSf)
+					YTopLoc = CInt(PD.Meta.AxisLoc(PD.Meta.LowGroup) - (PD.BarS.YMax - PD.BarS.YMin) * Yrg * AxisSf)
+					YBaseLoc = CInt(PD.Meta.AxisLoc(PD.Meta.LowGroup) - (PD.BarS.YMin - PD.BarS.YMin) * Yrg * AxisSf)
 					' Value to pixel. Example: YMin 0, Yrg 50 and Y2 2 give 100 px above the axis
 					' line. The minus sign is there because screen y grows downward.
-					Y2Loc = CInt(PD.Meta.AxisLoc(PD.Meta.LoGrp) - (Y2 - PD.BarS.YMin) * Yrg * AxisSf)
-					J1Loc = CInt(PD.Meta.AxisLoc(PD.Meta.LoGrp) - (J1 - PD.BarS.YMin) * Yrg * AxisSf)
-					MHi = CInt(PD.Meta.AxisLoc(PD.Meta.LoGrp) - (FSumS(NMean).UpperAdjacent - PD.BarS.YMin) * Yrg * AxisSf)
-					MLo = CInt(PD.Meta.AxisLoc(PD.Meta.LoGrp) - (FSumS(NMean).LowerAdjacent - PD.BarS.YMin) * Yrg * AxisSf)
+					Y2Loc = CInt(PD.Meta.AxisLoc(PD.Meta.LowGroup) - (Y2 - PD.BarS.YMin) * Yrg * AxisSf)
+					J1Loc = CInt(PD.Meta.AxisLoc(PD.Meta.LowGroup) - (J1 - PD.BarS.YMin) * Yrg * AxisSf)
+					MHi = CInt(PD.Meta.AxisLoc(PD.Meta.LowGroup) - (FSumS(NMean).UpperAdjacent - PD.BarS.YMin) * Yrg * AxisSf)
+					MLo = CInt(PD.Meta.AxisLoc(PD.Meta.LowGroup) - (FSumS(NMean).LowerAdjacent - PD.BarS.YMin) * Yrg * AxisSf)
 					Loc = CInt((NSites + X2) / 2)
 					' 2/14/2018
 					CStruct(L - 1, K - 1).Loaded = True
@@ -200,7 +200,7 @@ Namespace Reporting
 							' extension line's value instead of the axis base. YRef stays YMin
 							' either way.
 							If PD.NumExtensionLines > 0 Then
-								ysave = CInt(PD.Meta.AxisLoc(PD.Meta.LoGrp) - (PD.ExtensionLines(1).Value - PD.BarS.YMin) * Yrg * AxisSf)
+								ysave = CInt(PD.Meta.AxisLoc(PD.Meta.LowGroup) - (PD.ExtensionLines(1).Value - PD.BarS.YMin) * Yrg * AxisSf)
 								YRef = PD.BarS.YMin
 							Else
 								ysave = YBaseLoc
@@ -209,7 +209,7 @@ Namespace Reporting
 					End Select
 					' 4/3/2015 Added test in order to add mean and 95% CI to plot
 					If C = 11 Then
-						SumLocation = CInt(PD.Meta.AxisLoc(PD.Meta.LoGrp) - (Y2 - PD.BarS.YMin) * Yrg * AxisSf)
+						SumLocation = CInt(PD.Meta.AxisLoc(PD.Meta.LowGroup) - (Y2 - PD.BarS.YMin) * Yrg * AxisSf)
 						' Get the bar width
 						LegendDrawing.ComputeBarPositions(NSites, X2, 0, PD.NumObjects, PD.ObjOrder(C), PD.BarS.PercentWidth, 0, FillLeft, FillRight, FillCenter)
 						'   Draw the filled box and the line below the mean
@@ -279,9 +279,9 @@ Namespace Reporting
 					If C = 12 Then
 						' Interval ends in pixels. Y1 and Y3 are the averaged lows and highs from
 						' ComputeGroupSummaries.
-						SumInner = CInt(PD.Meta.AxisLoc(PD.Meta.LoGrp) - (Y2 - PD.BarS.YMin) * Yrg * AxisSf)
-						SumLow = CInt(PD.Meta.AxisLoc(PD.Meta.LoGrp) - (Y1 - PD.BarS.YMin) * Yrg * AxisSf)
-						SumOuter = CInt(PD.Meta.AxisLoc(PD.Meta.LoGrp) - (Y3 - PD.BarS.YMin) * Yrg * AxisSf)
+						SumInner = CInt(PD.Meta.AxisLoc(PD.Meta.LowGroup) - (Y2 - PD.BarS.YMin) * Yrg * AxisSf)
+						SumLow = CInt(PD.Meta.AxisLoc(PD.Meta.LowGroup) - (Y1 - PD.BarS.YMin) * Yrg * AxisSf)
+						SumOuter = CInt(PD.Meta.AxisLoc(PD.Meta.LowGroup) - (Y3 - PD.BarS.YMin) * Yrg * AxisSf)
 						Call LegendDrawing.ComputeBarPositions(NSites, X2, 0, PD.NumObjects, PD.ObjOrder(C), PD.BarS.PercentWidth, 0, LineLeft, LineRight, LineCenter)
 						'   Draw the filled box and the line below the mean
 						Select Case PD.BarS.BarOrDot

@@ -70,11 +70,11 @@ Partial Module ForestPlotRenderer
             End With
 
             With PlotData
-                .Reset()
+                .AllocateArrays()
             End With
 
             With Meta
-                .Reset()
+                .AllocateArrays()
             End With
 
             DataLimits.Version = 0
@@ -182,15 +182,15 @@ Partial Module ForestPlotRenderer
             DataLabelFormatPct.Initialize(2)
             DataLabelPosition = 0
             DataLabel.SetLabel(0, "")
-            DataLabel.SetFont(14)
+            DataLabel.ApplyLayoutPreset(14)
             DataLabelPct.SetLabel(0, "")
-            DataLabelPct.SetFont(14)
+            DataLabelPct.ApplyLayoutPreset(14)
 
             With Labs
                 .Title1(2).SetTitle(1, s)
-                .Title1(2).SetFont(13)
+                .Title1(2).ApplyLayoutPreset(13)
                 .Title2(2).SetTitle(0, "")
-                .Title2(2).SetFont(2)
+                .Title2(2).ApplyLayoutPreset(2)
             End With
 
             LabelSetup.ApplyDefaultTitles(Labs)
@@ -211,9 +211,9 @@ Partial Module ForestPlotRenderer
 
                 s = StringTable.ReadString(564978)
                 .Label.SetText(1, s)
-                .Label.SetFont(5)
+                .Label.ApplyLayoutPreset(5)
                 .Label2.SetText(0, StringTable.ReadString(25166))
-                .Label2.SetFont(5)
+                .Label2.ApplyLayoutPreset(5)
                 .ShiftH = 0
                 .ShiftV = 0
                 .Width = 200
@@ -486,20 +486,20 @@ Partial Module ForestPlotRenderer
             SetForestPlotLabelLayout(Me)
 
             Axis(0).Label.SetTitle(1, StringTable.ReadString(207165))
-            Axis(0).Label.SetFont(8)
-            Axis(0).Label.SetFont(6)
+            Axis(0).Label.ApplyLayoutPreset(8)
+            Axis(0).Label.ApplyLayoutPreset(6)
 
             Axis(1).Label.SetTitle(0, StringTable.ReadString(207165))
-            Axis(1).Label.SetFont(8)
-            Axis(1).Label.SetFont(7)
+            Axis(1).Label.ApplyLayoutPreset(8)
+            Axis(1).Label.ApplyLayoutPreset(7)
 
             Axis(2).Label.SetTitle(0, StringTable.ReadString(564971))
-            Axis(2).Label.SetFont(7)
-            Axis(2).Label.SetFont(8)
+            Axis(2).Label.ApplyLayoutPreset(7)
+            Axis(2).Label.ApplyLayoutPreset(8)
 
             Axis(3).Label.SetTitle(1, StringTable.ReadString(564971))
-            Axis(3).Label.SetFont(6)
-            Axis(3).Label.SetFont(8)
+            Axis(3).Label.ApplyLayoutPreset(6)
+            Axis(3).Label.ApplyLayoutPreset(8)
 
 
             With Axis(0)
@@ -521,8 +521,8 @@ Partial Module ForestPlotRenderer
                 .Ref.MinLineStr = ""
                 .Ref.MinRefPtStr = ""
                 .Ref.Label.SetLabelText(1, "")
-                .Ref.Label.SetFont(3)
-                .Ref.Label.SetFont(4)
+                .Ref.Label.ApplyLayoutPreset(3)
+                .Ref.Label.ApplyLayoutPreset(4)
                 .Ref.Format.Initialize(0)
                 .Ref.Characters = 8
                 .Ref.NumRefs = 0
@@ -561,8 +561,8 @@ Partial Module ForestPlotRenderer
                 .Ref.MinLineStr = ""
                 .Ref.MinRefPtStr = ""
                 .Ref.Label.SetLabelText(1, "")
-                .Ref.Label.SetFont(4)
-                .Ref.Label.SetFont(3)
+                .Ref.Label.ApplyLayoutPreset(4)
+                .Ref.Label.ApplyLayoutPreset(3)
                 .Ref.Format.Initialize(0)
                 .Ref.Characters = 8
                 .Ref.NumRefs = 0

@@ -29,8 +29,8 @@ Partial Module ForestPlotRenderer
                 ReDim GridLine2(1)
                 Legend.InitializeMargins()
                 Labs.Init()
-                PlotData.Init()
-                Meta.Init()
+                PlotData.AllocateArrays()
+                Meta.AllocateArrays()
 
                 K += 1 : Version = CInt(NumberParser2.ParseNumericText(AR(K)))
                 K += 1 : NumFactors = CInt(NumberParser2.ParseNumericText(AR(K)))
@@ -77,7 +77,7 @@ Partial Module ForestPlotRenderer
 
                 K += 1 : Legend.LoadLegend(CT, AR(K), 17)
 
-                K += 1 : Meta.AddFromClient(AR(K))
+                K += 1 : Meta.Deserialize(AR(K))
 
                 ' Order holds NumOrder + 1 values, indices 0..NumOrder, unlike Line. NumOrder = 3
                 ' reads four fields.
@@ -86,7 +86,7 @@ Partial Module ForestPlotRenderer
                     K += 1 : Order(I) = CInt(NumberParser2.ParseNumericText(AR(K)))
                 Next
 
-                K += 1 : PlotData.AddFromClient(AR(K))
+                K += 1 : PlotData.Parse(AR(K))
                 K += 1 : ExtraSymbols.AddFromClient(AR(K))
                 K += 1 : Xfactor = SpecialFunctions.ToDoubleOrDefault(NumberParser2.ParseNumericText(AR(K)), 0)
                 K += 1 : Yfactor = SpecialFunctions.ToDoubleOrDefault(NumberParser2.ParseNumericText(AR(K)), 0)
@@ -175,11 +175,11 @@ Partial Module ForestPlotRenderer
             Serialize &= Sep & GridLine2(1).Serialize
             Serialize &= Sep & Labs.GetToClient
             Serialize &= Sep & Legend.ToFingerprint
-            Serialize &= Sep & Meta.GetToClient
+            Serialize &= Sep & Meta.Serialize
             For I = 0 To NumOrder
                 Serialize &= Sep & Order(I).ToString
             Next
-            Serialize &= Sep & PlotData.GetToClient()
+            Serialize &= Sep & PlotData.ToDelimitedString()
             Serialize &= Sep & ExtraSymbols.GetToClient
             ' Double.ToString uses the current culture, and the reading side parses these doubles
             ' with NumberParser2.

@@ -75,7 +75,7 @@ Module ForestPlotUtils
             Next
 
             ChartHelpers.PollForCancel()
-            plots(1).PD.N = makeInput.NumRows
+            plots(1).PD.PointCount = makeInput.NumRows
 
             ' At least one group, so symbols is sized and filled for group 1.
             If plots(1).PD.NumGroups = 0 Then plots(1).PD.NumGroups = 1
@@ -95,7 +95,7 @@ Module ForestPlotUtils
             AxisScaling.ComputeLegendLength(plots(1), symbols)
             plots(1).Axis(0).Ref.Type = 0
 
-            If plots(1).Axis(3).Ref.Type = 0 Then CurveFitting.ComputeAxisTicks(minX, maxX, plots(1).PD.XMin, plots(1).PD.XMax, plots(1).PD.LogScale(plots(1).PD.iX))
+            If plots(1).Axis(3).Ref.Type = 0 Then CurveFitting.ComputeAxisTicks(minX, maxX, plots(1).PD.XMin, plots(1).PD.XMax, plots(1).PD.LogScale(plots(1).PD.IndexX))
 
             ' Y runs from 0 to the row count, so each row gets one unit of height.
             plots(1).PD.YMin = 0
@@ -190,7 +190,7 @@ Module ForestPlotUtils
 
         AxisScaling.UpdatePlotIndex(metaHandle, plot)
 
-        For rowIndex = 1 To plot.PD.N
+        For rowIndex = 1 To plot.PD.PointCount
 
             If rows(rowIndex).Index > 0 Then
 

@@ -44,7 +44,7 @@ Partial Friend NotInheritable Class GridSolver
         ' Points are stored from index 1 because Int75 is incremented before each store. The
         ' arrays are sized Int77 so that index Int77 exists.
         Int77 = Int88 * Int89
-        ScatterPlotArray1(2).PD.N = Int77
+        ScatterPlotArray1(2).PD.PointCount = Int77
         Int75 = 0
 
         Call ChartHelpers.PollForCancel()

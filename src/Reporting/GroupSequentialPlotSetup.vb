@@ -1878,7 +1878,7 @@ Module GroupSequentialPlotSetup
                     Me.PaintListBoxOrder(I) = CInt(NumberParser2.ParseNumericText(Items(Count)))
                 Next
                 Count += 1
-                Me.PlotData.LoadFromString(Items(Count))
+                Me.PlotData.Parse(Items(Count))
                 Count += 1
                 Me.LineZ.Parse(Items(Count))
                 Count += 1

@@ -23,7 +23,7 @@ Partial Module HistogramAxis
 
 		'Set the properties so that the file name
 		'field is defined and make sure that it is not an empty string
-		Histo.PlotDataSet.SetDefaults()
+		Histo.PlotDataSet.AllocateArrays()
 		' A nonzero result means the name is empty, so a metafile name is chosen before it is
 		' copied into Histo.
 		If PathHelper.IsEmptyName(SC.ScatterParms.MetaFileName) <> 0 Then
@@ -142,7 +142,7 @@ Partial Module HistogramAxis
 					Histo.Axis(3).Ref.DataMin = xmin
 
 					' Record the axis 2 scale as the x scale type of the data set.
-					Histo.PlotDataSet.LogScale(Histo.PlotDataSet.iX) = Histo.Axis(2).Scale
+					Histo.PlotDataSet.LogScale(Histo.PlotDataSet.IndexX) = Histo.Axis(2).Scale
 					PlotFormFactory.ApplyAxisScale(Histo.Axis(2), Histo.Axis(3), xmin, XMax, False)
 
 					ScaleHistogramAxes(r, Histo.HistoParameters, Histo.Axis(2), Histo.Axis(3))
@@ -228,7 +228,7 @@ Partial Module HistogramAxis
 					Histo.Axis(0).Ref.DataMin = MinInY
 					Histo.Axis(1).Ref.DataMax = MaxY
 					Histo.Axis(1).Ref.DataMin = MinInY
-					Histo.PlotDataSet.LogScale(Histo.PlotDataSet.iY) = Histo.Axis(0).Scale
+					Histo.PlotDataSet.LogScale(Histo.PlotDataSet.IndexY) = Histo.Axis(0).Scale
 					PlotFormFactory.ApplyAxisScale(Histo.Axis(0), Histo.Axis(1), MinInY, MaxY, False)
 					PlotRenderer3.ComputeAxisRange(Histo.Axis(0))
 					PlotRenderer3.ComputeAxisRange(Histo.Axis(1))
@@ -263,7 +263,7 @@ Partial Module HistogramAxis
 				SyncAxisVisibility(Histo)
 
 				' r here is the count kept by the last pass of the loop.
-				Histo.PlotDataSet.N = r
+				Histo.PlotDataSet.PointCount = r
 
 				' Load up the Labels that are used for the y-axis on the histograms.
 				Select Case Histo.HistoParameters.CumulativeScale

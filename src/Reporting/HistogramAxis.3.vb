@@ -39,7 +39,7 @@ Partial Module HistogramAxis
         Dim dotGroups As LegendStructures.SymbolGroupsStructure
         Dim boxGroups As LegendStructures.SymbolGroupsStructure
 
-        numRows = histo.PlotDataSet.N                           'Number of rows in 2-DIMENSIONAL array.
+        numRows = histo.PlotDataSet.PointCount                           'Number of rows in 2-DIMENSIONAL array.
         ' The arrays are built only when one of the horizontal borders is on, and the draws below
         ' use them.
         If histo.BorderDotHort.Active + histo.BorderBoxHort.Active <> 0 Then
@@ -59,7 +59,7 @@ Partial Module HistogramAxis
 
         Select Case histo.BorderDotHort.Active
             Case 1, 2
-                histo.BorderDotHort.N = histo.PlotDataSet.N
+                histo.BorderDotHort.N = histo.PlotDataSet.PointCount
                 histo.BorderDotHort.XMin = histo.Axis(3).Ref.Minimum
                 histo.BorderDotHort.XMax = histo.Axis(3).Ref.Maximum
                 histo.BorderDotHort.Bound1 = histo.Meta.AxisLoc(0)
@@ -70,7 +70,7 @@ Partial Module HistogramAxis
         Select Case histo.BorderBoxHort.Active
             Case 1, 2
                 histo.BorderBoxHort.GroupType = 1
-                histo.BorderBoxHort.N = histo.PlotDataSet.N
+                histo.BorderBoxHort.N = histo.PlotDataSet.PointCount
                 histo.BorderBoxHort.NumGroups = histo.PlotDataSet.NumGroups
                 histo.BorderBoxHort.XMin = histo.Axis(3).Ref.Minimum
                 histo.BorderBoxHort.XMax = histo.Axis(3).Ref.Maximum

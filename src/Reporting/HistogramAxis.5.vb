@@ -538,10 +538,10 @@ cont4:
         hist.Legend.Left = hist.Legend.Left + hist.Legend.ShiftH
 
         'axis crossings
-        hist.Meta.AxisExactLoc(0) = ChartRenderer2.ResolveAxisOffset(hist.Axis(0).CrossesAxis, hist.Axis(0).ScaleOpposite, hist.Axis(0).LogBaseIdOpposite, hist.Meta.AxisLineLoc(0), hist.Meta.AxisLineLoc(1), hist.Meta.Intercept(hist.Meta.iX), hist.Meta.Slope(hist.Meta.iX))
-        hist.Meta.AxisExactLoc(1) = ChartRenderer2.ResolveAxisOffset(hist.Axis(1).CrossesAxis, hist.Axis(1).ScaleOpposite, hist.Axis(1).LogBaseIdOpposite, hist.Meta.AxisLineLoc(1), hist.Meta.AxisLineLoc(0), hist.Meta.Intercept(hist.Meta.iX), hist.Meta.Slope(hist.Meta.iX))
-        hist.Meta.AxisExactLoc(2) = ChartRenderer2.ResolveAxisOffset(hist.Axis(2).CrossesAxis, hist.Axis(2).ScaleOpposite, hist.Axis(2).LogBaseIdOpposite, hist.Meta.AxisLineLoc(2), hist.Meta.AxisLineLoc(3), hist.Meta.Intercept(hist.Meta.iY), hist.Meta.Slope(hist.Meta.iY))
-        hist.Meta.AxisExactLoc(3) = ChartRenderer2.ResolveAxisOffset(hist.Axis(3).CrossesAxis, hist.Axis(3).ScaleOpposite, hist.Axis(3).LogBaseIdOpposite, hist.Meta.AxisLineLoc(3), hist.Meta.AxisLineLoc(2), hist.Meta.Intercept(hist.Meta.iY), hist.Meta.Slope(hist.Meta.iY))
+        hist.Meta.AxisExactLoc(0) = ChartRenderer2.ResolveAxisOffset(hist.Axis(0).CrossesAxis, hist.Axis(0).ScaleOpposite, hist.Axis(0).LogBaseIdOpposite, hist.Meta.AxisLineLoc(0), hist.Meta.AxisLineLoc(1), hist.Meta.Intercept(hist.Meta.XAxisIndex), hist.Meta.Slope(hist.Meta.XAxisIndex))
+        hist.Meta.AxisExactLoc(1) = ChartRenderer2.ResolveAxisOffset(hist.Axis(1).CrossesAxis, hist.Axis(1).ScaleOpposite, hist.Axis(1).LogBaseIdOpposite, hist.Meta.AxisLineLoc(1), hist.Meta.AxisLineLoc(0), hist.Meta.Intercept(hist.Meta.XAxisIndex), hist.Meta.Slope(hist.Meta.XAxisIndex))
+        hist.Meta.AxisExactLoc(2) = ChartRenderer2.ResolveAxisOffset(hist.Axis(2).CrossesAxis, hist.Axis(2).ScaleOpposite, hist.Axis(2).LogBaseIdOpposite, hist.Meta.AxisLineLoc(2), hist.Meta.AxisLineLoc(3), hist.Meta.Intercept(hist.Meta.YAxisIndex), hist.Meta.Slope(hist.Meta.YAxisIndex))
+        hist.Meta.AxisExactLoc(3) = ChartRenderer2.ResolveAxisOffset(hist.Axis(3).CrossesAxis, hist.Axis(3).ScaleOpposite, hist.Axis(3).LogBaseIdOpposite, hist.Meta.AxisLineLoc(3), hist.Meta.AxisLineLoc(2), hist.Meta.Intercept(hist.Meta.YAxisIndex), hist.Meta.Slope(hist.Meta.YAxisIndex))
 
     End Sub
 

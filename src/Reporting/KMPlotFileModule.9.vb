@@ -145,7 +145,7 @@ Partial Module KMPlotFileModule
 			Labs.Initialize()
 
 			InitializeLayoutArrays(PD)
-			Meta.Initialize()
+			Meta.AllocateArrays()
 
 			If Has1Group Then
 				Ex.NumGroups = 1

@@ -82,7 +82,7 @@ Namespace Reporting
             bp.MFName = inParms.SPL.MetaFileName
             bp.Meta.InitializeAxes(bp.PlotData.Orientation)
 
-            bp.PlotData.SetupDefaults()
+            bp.PlotData.AllocateArrays()
 
             '--------------------------------------------------------------------------
             'Fill Axis array with the labels to be used.  The labels may be changed
@@ -286,7 +286,7 @@ Namespace Reporting
                             End With
                         End If
                     Next row
-                    bp.PlotData.N = count
+                    bp.PlotData.PointCount = count
 
                     'Reset number allocated for array variables
                     ReDim Preserve plotArray(count)
@@ -296,7 +296,7 @@ Namespace Reporting
                     ReDim Preserve groups(count)
 
                     If center50 = True Then
-                        Call ScalePlotData(bp.PlotData.N, centerMin, centerMax, bp.Axis(bp.Meta.LoNum), plotArray, inParms.SPL.ProcDataInputType)
+                        Call ScalePlotData(bp.PlotData.PointCount, centerMin, centerMax, bp.Axis(bp.Meta.LoNum), plotArray, inParms.SPL.ProcDataInputType)
                     End If
                     ' Collapsed and error-bar input takes its y bounds from the values with their
                     ' error limits. Other input builds box summaries and density data and takes
@@ -320,7 +320,7 @@ Namespace Reporting
                             Call Data_Specifications_Means4(yMax, yMin, bp, plotValues, sortIndex)
                             ' If no routine moved a bound off its sentinel, the bound falls back
                             ' to the data value at the last or first entry of sortIndex.
-                            If System.Math.Abs(yMax) = 1.7E+308 Then yMax = plotValues(sortIndex(bp.PlotData.N))
+                            If System.Math.Abs(yMax) = 1.7E+308 Then yMax = plotValues(sortIndex(bp.PlotData.PointCount))
                             If System.Math.Abs(yMin) = 1.7E+308 Then yMin = plotValues(sortIndex(1))
                     End Select
 

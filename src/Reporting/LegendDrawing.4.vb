@@ -466,11 +466,11 @@ Partial Module LegendDrawing
         ' This needs both axis line locations on each dimension, so it can only run after the
         ' left, right, top and bottom passes. The left and right axes use the iX intercept and
         ' slope; the top and bottom axes use the iY ones.
-        d.Meta.AxisExactLoc(X) = ChartRenderer2.ResolveAxisOffset(d.Axis(conAxisLeft).CrossesAxis, d.Axis(conAxisLeft).ScaleOpposite, d.Axis(conAxisLeft).LogBaseIdOpposite, d.Meta.AxisLineLoc(X), d.Meta.AxisLineLoc(Right), d.Meta.Intercept(d.Meta.iX), d.Meta.Slope(d.Meta.iX))
-        d.Meta.AxisExactLoc(Right) = ChartRenderer2.ResolveAxisOffset(d.Axis(conAxisRight).CrossesAxis, d.Axis(conAxisRight).ScaleOpposite, d.Axis(conAxisRight).LogBaseIdOpposite, d.Meta.AxisLineLoc(Right), d.Meta.AxisLineLoc(X), d.Meta.Intercept(d.Meta.iX), d.Meta.Slope(d.Meta.iX))
+        d.Meta.AxisExactLoc(X) = ChartRenderer2.ResolveAxisOffset(d.Axis(conAxisLeft).CrossesAxis, d.Axis(conAxisLeft).ScaleOpposite, d.Axis(conAxisLeft).LogBaseIdOpposite, d.Meta.AxisLineLoc(X), d.Meta.AxisLineLoc(Right), d.Meta.Intercept(d.Meta.XAxisIndex), d.Meta.Slope(d.Meta.XAxisIndex))
+        d.Meta.AxisExactLoc(Right) = ChartRenderer2.ResolveAxisOffset(d.Axis(conAxisRight).CrossesAxis, d.Axis(conAxisRight).ScaleOpposite, d.Axis(conAxisRight).LogBaseIdOpposite, d.Meta.AxisLineLoc(Right), d.Meta.AxisLineLoc(X), d.Meta.Intercept(d.Meta.XAxisIndex), d.Meta.Slope(d.Meta.XAxisIndex))
 
-        d.Meta.AxisExactLoc(Y) = ChartRenderer2.ResolveAxisOffset(d.Axis(conAxisTop).CrossesAxis, d.Axis(conAxisTop).ScaleOpposite, d.Axis(conAxisTop).LogBaseIdOpposite, d.Meta.AxisLineLoc(Y), d.Meta.AxisLineLoc(Bottom), d.Meta.Intercept(d.Meta.iY), d.Meta.Slope(d.Meta.iY))
-        d.Meta.AxisExactLoc(Bottom) = ChartRenderer2.ResolveAxisOffset(d.Axis(conAxisBottom).CrossesAxis, d.Axis(conAxisBottom).ScaleOpposite, d.Axis(conAxisBottom).LogBaseIdOpposite, d.Meta.AxisLineLoc(Bottom), d.Meta.AxisLineLoc(Y), d.Meta.Intercept(d.Meta.iY), d.Meta.Slope(d.Meta.iY))
+        d.Meta.AxisExactLoc(Y) = ChartRenderer2.ResolveAxisOffset(d.Axis(conAxisTop).CrossesAxis, d.Axis(conAxisTop).ScaleOpposite, d.Axis(conAxisTop).LogBaseIdOpposite, d.Meta.AxisLineLoc(Y), d.Meta.AxisLineLoc(Bottom), d.Meta.Intercept(d.Meta.YAxisIndex), d.Meta.Slope(d.Meta.YAxisIndex))
+        d.Meta.AxisExactLoc(Bottom) = ChartRenderer2.ResolveAxisOffset(d.Axis(conAxisBottom).CrossesAxis, d.Axis(conAxisBottom).ScaleOpposite, d.Axis(conAxisBottom).LogBaseIdOpposite, d.Meta.AxisLineLoc(Bottom), d.Meta.AxisLineLoc(Y), d.Meta.Intercept(d.Meta.YAxisIndex), d.Meta.Slope(d.Meta.YAxisIndex))
     End Sub
 
     '-------------------------------------------------------------------------------------------------------------------------

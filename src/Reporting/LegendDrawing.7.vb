@@ -86,24 +86,24 @@ Partial Module LegendDrawing
     ''' </summary>
     Public Sub PrepareBoxData(ByRef BoxPlot As BoxPlotStructure, ByVal XY() As LegendStructures.PlotArrayType, ByRef X1I() As Double, ByRef XY_Idx() As Integer, ByRef XY_GrpNum() As Integer, ByRef GrpLabel() As String, ByRef DensityData As LegendStructures.DensityTraceType, ByRef DensityArray(,) As LogLinearModels.DataCell, ByRef FNS() As LegendStructures.FiveNumberSummaryType)
 
-        ReDim X1I(BoxPlot.PlotData.N)
-        ReDim XY_Idx(BoxPlot.PlotData.N)
-        ReDim XY_GrpNum(BoxPlot.PlotData.N)
-        ReDim GrpLabel(BoxPlot.PlotData.N)
+        ReDim X1I(BoxPlot.PlotData.PointCount)
+        ReDim XY_Idx(BoxPlot.PlotData.PointCount)
+        ReDim XY_GrpNum(BoxPlot.PlotData.PointCount)
+        ReDim GrpLabel(BoxPlot.PlotData.PointCount)
 
         ' Values are taken back from the axis scale, such as a log axis, to data units before
         ' sorting, so the box statistics use raw values.
-        For i As Integer = 1 To BoxPlot.PlotData.N
+        For i As Integer = 1 To BoxPlot.PlotData.PointCount
             X1I(i) = PlotFormFactory.UnscaleValue(XY(i).Y, BoxPlot.Axis(BoxPlot.Meta.LoNum).Scale, BoxPlot.Axis(BoxPlot.Meta.LoNum).LogBaseId)
         Next i
-        ArraySorter.ArgSortDoubles(BoxPlot.PlotData.N, X1I, XY_Idx)
+        ArraySorter.ArgSortDoubles(BoxPlot.PlotData.PointCount, X1I, XY_Idx)
         ' XY_Idx maps each sorted position to its original point, keeping group numbers and labels
         ' aligned with the sorted values.
-        For i As Integer = 1 To BoxPlot.PlotData.N
+        For i As Integer = 1 To BoxPlot.PlotData.PointCount
             XY_GrpNum(i) = XY(XY_Idx(i)).Group : GrpLabel(i) = XY(XY_Idx(i)).Text
         Next i
 
-        BoxPlot.Box.N = BoxPlot.PlotData.N
+        BoxPlot.Box.N = BoxPlot.PlotData.PointCount
         BoxPlot.Box.NumGroups = BoxPlot.PlotData.NumGroups
         BoxPlot.Box.NumGroupsActive = BoxPlot.Box.NumGroups
         BoxPlot.Box.GroupStart = 1
@@ -123,14 +123,14 @@ Partial Module LegendDrawing
 
     Public Sub FillBoxPlotData(ByVal ErrorInputType As Enums._UserErrorInputType, ByRef BoxPlot As BoxPlotStructure, ByVal XY() As LegendStructures.PlotArrayType, ByRef X1I() As Double, ByRef UpperBoundI() As Double, ByRef LowerBoundI() As Double, ByRef XY_Idx() As Integer, ByRef XY_GrpNum() As Integer, ByRef GrpLabel() As String, ByRef FNS() As LegendStructures.FiveNumberSummaryType)
 
-        ReDim X1I(BoxPlot.PlotData.N)
-        ReDim UpperBoundI(BoxPlot.PlotData.N)
-        ReDim LowerBoundI(BoxPlot.PlotData.N)
-        ReDim XY_Idx(BoxPlot.PlotData.N)
-        ReDim XY_GrpNum(BoxPlot.PlotData.N)
-        ReDim GrpLabel(BoxPlot.PlotData.N)
+        ReDim X1I(BoxPlot.PlotData.PointCount)
+        ReDim UpperBoundI(BoxPlot.PlotData.PointCount)
+        ReDim LowerBoundI(BoxPlot.PlotData.PointCount)
+        ReDim XY_Idx(BoxPlot.PlotData.PointCount)
+        ReDim XY_GrpNum(BoxPlot.PlotData.PointCount)
+        ReDim GrpLabel(BoxPlot.PlotData.PointCount)
 
-        For i As Integer = 1 To BoxPlot.PlotData.N
+        For i As Integer = 1 To BoxPlot.PlotData.PointCount
             X1I(i) = PlotFormFactory.UnscaleValue(XY(i).Y, BoxPlot.Axis(BoxPlot.Meta.LoNum).Scale, BoxPlot.Axis(BoxPlot.Meta.LoNum).LogBaseId)
         Next i
 
@@ -138,24 +138,24 @@ Partial Module LegendDrawing
         ' uses the user's limits directly.
         Select Case ErrorInputType
             Case Enums._UserErrorInputType.None, Enums._UserErrorInputType.Delta
-                For i As Integer = 1 To BoxPlot.PlotData.N
+                For i As Integer = 1 To BoxPlot.PlotData.PointCount
                     UpperBoundI(i) = PlotFormFactory.UnscaleValue(XY(i).Y + XY(i).ErrY.UserDelta, BoxPlot.Axis(BoxPlot.Meta.LoNum).Scale, BoxPlot.Axis(BoxPlot.Meta.LoNum).LogBaseId)
                     LowerBoundI(i) = PlotFormFactory.UnscaleValue(XY(i).Y - XY(i).ErrY.UserDelta, BoxPlot.Axis(BoxPlot.Meta.LoNum).Scale, BoxPlot.Axis(BoxPlot.Meta.LoNum).LogBaseId)
                 Next i
             Case Enums._UserErrorInputType.Bounds
                 ' Bounds are stored by original point index, not sorted order, so they are paired
                 ' with sorted values through XY_Idx.
-                For i As Integer = 1 To BoxPlot.PlotData.N
+                For i As Integer = 1 To BoxPlot.PlotData.PointCount
                     UpperBoundI(i) = PlotFormFactory.UnscaleValue(XY(i).ErrY.UserUpperBound, BoxPlot.Axis(BoxPlot.Meta.LoNum).Scale, BoxPlot.Axis(BoxPlot.Meta.LoNum).LogBaseId)
                     LowerBoundI(i) = PlotFormFactory.UnscaleValue(XY(i).ErrY.UserLowerBound, BoxPlot.Axis(BoxPlot.Meta.LoNum).Scale, BoxPlot.Axis(BoxPlot.Meta.LoNum).LogBaseId)
                 Next i
         End Select
-        ArraySorter.ArgSortDoubles(BoxPlot.PlotData.N, X1I, XY_Idx)
-        For i As Integer = 1 To BoxPlot.PlotData.N
+        ArraySorter.ArgSortDoubles(BoxPlot.PlotData.PointCount, X1I, XY_Idx)
+        For i As Integer = 1 To BoxPlot.PlotData.PointCount
             XY_GrpNum(i) = XY(XY_Idx(i)).Group : GrpLabel(i) = XY(XY_Idx(i)).Text
         Next i
 
-        BoxPlot.Box.N = BoxPlot.PlotData.N
+        BoxPlot.Box.N = BoxPlot.PlotData.PointCount
         BoxPlot.Box.NumGroups = BoxPlot.PlotData.NumGroups
         BoxPlot.Box.NumGroupsActive = BoxPlot.Box.NumGroups
         BoxPlot.Box.GroupStart = 1
@@ -185,7 +185,7 @@ Partial Module LegendDrawing
 
         If BoxPlot.Density.ShowDensity Then
 
-            BorderRenderer.BuildDensityArray(BoxPlot.PlotData.N, BoxPlot.PlotData.NumGroups, X1I, XY_Idx, XY_GrpNum, DensityArray, DensityData)
+            BorderRenderer.BuildDensityArray(BoxPlot.PlotData.PointCount, BoxPlot.PlotData.NumGroups, X1I, XY_Idx, XY_GrpNum, DensityArray, DensityData)
 
             ' Each group is scaled so its peak is 1. For example, 2, 4 and 8 become 0.25, 0.5 and
             ' 1.

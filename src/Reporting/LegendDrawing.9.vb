@@ -37,8 +37,8 @@ Partial Module LegendDrawing
 
             Call Legend.InitializeMargins()
             Call Labs.Reset()
-            Call PlotData.Reset()
-            Call Meta.Reset()
+            Call PlotData.AllocateArrays()
+            Call Meta.AllocateArrays()
 
             Ex.Version = 0
             Ex.Custom = 0
@@ -332,15 +332,15 @@ Partial Module LegendDrawing
 
             DataLabelPosition = 4
             DataLabel.SetText(0, "")
-            DataLabel.ApplyStyle(14)
+            DataLabel.ApplyLayoutPreset(14)
 
             Labs.Title1(2).SetCaption(1,
                                       StringTable.ReadString(564964))
-            Labs.Title1(2).ApplyStyle(2)
+            Labs.Title1(2).ApplyLayoutPreset(2)
 
             Labs.Title2(2).SetCaption(1,
                                       StringTable.ReadString(230843))
-            Labs.Title2(2).ApplyStyle(2)
+            Labs.Title2(2).ApplyLayoutPreset(2)
 
             Call LabelSetup.ApplyDefaultTitles(Labs)
 
@@ -348,7 +348,7 @@ Partial Module LegendDrawing
                 Case Enums._ProcDataInputType.MeansPlot, Enums._ProcDataInputType.DiffsPlot, Enums._ProcDataInputType.DiffsPlot1
                     Labs.Title1(3).SetCaption(1,
                                               StringTable.ReadString(565694))
-                    Labs.Title1(3).ApplyStyle(2)
+                    Labs.Title1(3).ApplyLayoutPreset(2)
             End Select
 
             LegendBP.Version = 0
@@ -363,8 +363,8 @@ Partial Module LegendDrawing
                 With LegendBP.Lab(i)
                     .TxT.SetText(1, StringTable.ReadString(565701) & i.ToString)
                     .Title.SetTitle(1, StringTable.ReadString(97105))
-                    .TxT.ApplyStyle(2)
-                    .Title.ApplyStyle(2)
+                    .TxT.ApplyLayoutPreset(2)
+                    .Title.ApplyLayoutPreset(2)
                     .SymbolSize = 100
                     .Width = 100
                     .Show = 1
@@ -416,10 +416,10 @@ Partial Module LegendDrawing
                                       strLegendLabel)
             End If
 
-            Legend.Label.ApplyStyle(5)
+            Legend.Label.ApplyLayoutPreset(5)
             Legend.Label2.SetTitle(0,
                                    StringTable.ReadString(29079))
-            Legend.Label2.ApplyStyle(5)
+            Legend.Label2.ApplyLayoutPreset(5)
             Legend.ShiftH = 0
             Legend.ShiftV = 0
             Legend.Width = 200
@@ -682,19 +682,19 @@ Partial Module LegendDrawing
             End If
 
             Axis(0).Label.SetCaption(1, strXLabel)
-            Axis(0).Label.ApplyStyle(8)
-            Axis(0).Label.ApplyStyle(6)
+            Axis(0).Label.ApplyLayoutPreset(8)
+            Axis(0).Label.ApplyLayoutPreset(6)
             Axis(1).Label.SetCaption(0, strXLabel)
-            Axis(1).Label.ApplyStyle(8)
-            Axis(1).Label.ApplyStyle(7)
+            Axis(1).Label.ApplyLayoutPreset(8)
+            Axis(1).Label.ApplyLayoutPreset(7)
 
             Axis(2).Label.SetCaption(0, StringTable.ReadString(564971))
-            Axis(2).Label.ApplyStyle(7)
-            Axis(2).Label.ApplyStyle(8)
+            Axis(2).Label.ApplyLayoutPreset(7)
+            Axis(2).Label.ApplyLayoutPreset(8)
 
             Axis(3).Label.SetCaption(1, StringTable.ReadString(564971))
-            Axis(3).Label.ApplyStyle(6)
-            Axis(3).Label.ApplyStyle(8)
+            Axis(3).Label.ApplyLayoutPreset(6)
+            Axis(3).Label.ApplyLayoutPreset(8)
 
             With Axis(0).Ref
                 .Active = 1
@@ -719,8 +719,8 @@ Partial Module LegendDrawing
                 .MinLineStr = ""
                 .MinRefPtStr = ""
                 .Label.SetLabel(1, "")
-                .Label.ApplyStyle(3)
-                .Label.ApplyStyle(4)
+                .Label.ApplyLayoutPreset(3)
+                .Label.ApplyLayoutPreset(4)
                 .Format.Init(0)
                 .Characters = 8
                 .NumRefs = 0
@@ -762,8 +762,8 @@ Partial Module LegendDrawing
                 .MinLineStr = ""
                 .MinRefPtStr = ""
                 .Label.SetLabel(1, "")
-                .Label.ApplyStyle(4)
-                .Label.ApplyStyle(3)
+                .Label.ApplyLayoutPreset(4)
+                .Label.ApplyLayoutPreset(3)
                 .Format.Init(0)
                 .Characters = 8
                 .NumRefs = 0

@@ -45,7 +45,7 @@ Namespace Reporting
 			''Set Meta variables
 			Gr.Meta.InitializeAxes(Gr.PD.Orientation)
 
-			Gr.PD.ResetData()
+			Gr.PD.AllocateArrays()
 
 			''Set Axis values
 			AxisHelper.SetDefAxis(Gr.Axis, Dat.SPL.Labels)
@@ -230,13 +230,13 @@ Namespace Reporting
 							End If
 						End If
 					Next I
-					Gr.PD.N = N
+					Gr.PD.PointCount = N
 					' This trims all five arrays to exactly N points. From here on, the loops run
 					' over 1..N.
 					ReDim Preserve GrPoints(N), Rank(N), iGrp1(N), NGrp1(N), Midrank(N)
 
 					If Rev = True Then
-						Call ScalePlotArray(Gr.PD.N, MinX, MaxX, Gr.Axis(Gr.Meta.LoNum), GrPoints, CType(Dat.SPL.ProcDataInputType, _ProcDataInputType))
+						Call ScalePlotArray(Gr.PD.PointCount, MinX, MaxX, Gr.Axis(Gr.Meta.LoNum), GrPoints, CType(Dat.SPL.ProcDataInputType, _ProcDataInputType))
 					End If
 
 					'' End set up data 

@@ -11,26 +11,26 @@ Namespace Reporting
             Dim p, ip, g As Integer
 
             ' All arrays are 1-based up to PD.N; index 0 is unused.
-            ReDim AxisValue(ViolinPlot.PD.N)
-            ReDim AxisGroup(ViolinPlot.PD.N)
-            ReDim AxisGroup1(ViolinPlot.PD.N)
-            ReDim AxisName(ViolinPlot.PD.N)
+            ReDim AxisValue(ViolinPlot.PD.PointCount)
+            ReDim AxisGroup(ViolinPlot.PD.PointCount)
+            ReDim AxisGroup1(ViolinPlot.PD.PointCount)
+            ReDim AxisName(ViolinPlot.PD.PointCount)
 
-            For p = 1 To ViolinPlot.PD.N
+            For p = 1 To ViolinPlot.PD.PointCount
                 AxisValue(p) = PlotFormFactory.UnscaleValue(XYData(p).Y, ViolinPlot.Axis(ViolinPlot.Meta.LoNum).Scale, ViolinPlot.Axis(ViolinPlot.Meta.LoNum).LogBaseId)
             Next
 
             ' After this call, AxisGroup(p) is the original row of the p-th sorted value. The
             ' loops below rely on it to pick group and label in sorted order.
-            Call ArraySorter.ArgSortDoubles(ViolinPlot.PD.N, AxisValue, AxisGroup)
+            Call ArraySorter.ArgSortDoubles(ViolinPlot.PD.PointCount, AxisValue, AxisGroup)
 
-            For p = 1 To ViolinPlot.PD.N
+            For p = 1 To ViolinPlot.PD.PointCount
                 ip = AxisGroup(p)
                 AxisGroup1(p) = XYData(ip).Group
                 AxisName(p) = XYData(ip).Text
             Next
 
-            ViolinPlot.Box.N = ViolinPlot.PD.N
+            ViolinPlot.Box.N = ViolinPlot.PD.PointCount
             ViolinPlot.Box.NumGroups = ViolinPlot.PD.NumGroups
             ViolinPlot.Box.NumGroupsActive = ViolinPlot.Box.NumGroups
             ViolinPlot.Box.GroupStart = 1
@@ -59,14 +59,14 @@ Namespace Reporting
 
             Dim ip, p As Integer
 
-            ReDim AxisValue(ViolinPlot.PD.N)
-            ReDim HVal(ViolinPlot.PD.N)
-            ReDim LVal(ViolinPlot.PD.N)
-            ReDim AxisGroup(ViolinPlot.PD.N)
-            ReDim AxisGroup1(ViolinPlot.PD.N)
-            ReDim AxisName(ViolinPlot.PD.N)
+            ReDim AxisValue(ViolinPlot.PD.PointCount)
+            ReDim HVal(ViolinPlot.PD.PointCount)
+            ReDim LVal(ViolinPlot.PD.PointCount)
+            ReDim AxisGroup(ViolinPlot.PD.PointCount)
+            ReDim AxisGroup1(ViolinPlot.PD.PointCount)
+            ReDim AxisName(ViolinPlot.PD.PointCount)
 
-            For p = 1 To ViolinPlot.PD.N
+            For p = 1 To ViolinPlot.PD.PointCount
                 AxisValue(p) = PlotFormFactory.UnscaleValue(XYData(p).Y, ViolinPlot.Axis(ViolinPlot.Meta.LoNum).Scale, ViolinPlot.Axis(ViolinPlot.Meta.LoNum).LogBaseId)
             Next
 
@@ -74,7 +74,7 @@ Namespace Reporting
 
                 Case Enums._UserErrorInputType.None
 
-                    For p = 1 To ViolinPlot.PD.N
+                    For p = 1 To ViolinPlot.PD.PointCount
                         ' The delta is added in plotted (scaled) units before unscaling, so on a
                         ' non-linear axis the two arms of the bar can differ in data units. For
                         ' example, if UnscaleValue maps 1, 2 and 3 to 10, 100 and 1000, then Y=2
@@ -85,14 +85,14 @@ Namespace Reporting
 
                 Case Enums._UserErrorInputType.Delta
 
-                    For p = 1 To ViolinPlot.PD.N
+                    For p = 1 To ViolinPlot.PD.PointCount
                         HVal(p) = PlotFormFactory.UnscaleValue(XYData(p).Y + XYData(p).ErrY.UserDelta, ViolinPlot.Axis(ViolinPlot.Meta.LoNum).Scale, ViolinPlot.Axis(ViolinPlot.Meta.LoNum).LogBaseId)
                         LVal(p) = PlotFormFactory.UnscaleValue(XYData(p).Y - XYData(p).ErrY.UserDelta, ViolinPlot.Axis(ViolinPlot.Meta.LoNum).Scale, ViolinPlot.Axis(ViolinPlot.Meta.LoNum).LogBaseId)
                     Next
 
                 Case Enums._UserErrorInputType.Bounds
 
-                    For p = 1 To ViolinPlot.PD.N
+                    For p = 1 To ViolinPlot.PD.PointCount
                         ' Bounds are taken as entered, with no delta arithmetic.
                         HVal(p) = PlotFormFactory.UnscaleValue(XYData(p).ErrY.UserUpperBound, ViolinPlot.Axis(ViolinPlot.Meta.LoNum).Scale, ViolinPlot.Axis(ViolinPlot.Meta.LoNum).LogBaseId)
                         LVal(p) = PlotFormFactory.UnscaleValue(XYData(p).ErrY.UserLowerBound, ViolinPlot.Axis(ViolinPlot.Meta.LoNum).Scale, ViolinPlot.Axis(ViolinPlot.Meta.LoNum).LogBaseId)
@@ -100,15 +100,15 @@ Namespace Reporting
 
             End Select
 
-            Call ArraySorter.ArgSortDoubles(ViolinPlot.PD.N, AxisValue, AxisGroup)
+            Call ArraySorter.ArgSortDoubles(ViolinPlot.PD.PointCount, AxisValue, AxisGroup)
 
-            For p = 1 To ViolinPlot.PD.N
+            For p = 1 To ViolinPlot.PD.PointCount
                 ip = AxisGroup(p)
                 AxisGroup1(p) = XYData(ip).Group
                 AxisName(p) = XYData(ip).Text
             Next
 
-            ViolinPlot.Box.N = ViolinPlot.PD.N
+            ViolinPlot.Box.N = ViolinPlot.PD.PointCount
             ViolinPlot.Box.NumGroups = ViolinPlot.PD.NumGroups
             ViolinPlot.Box.NumGroupsActive = ViolinPlot.Box.NumGroups
             ViolinPlot.Box.GroupStart = 1
@@ -201,7 +201,7 @@ Namespace Reporting
             ReDim DensityValues(0, 0)
 
             If ViolinPlot.Density.ShowDensity <> 0 Then
-                Call BorderRenderer.LoadDensities(ViolinPlot.PD.N, ViolinPlot.PD.NumGroups, AxisValue, AxisGroup, AxisGroup1, DensityValues, TraceDetails)
+                Call BorderRenderer.LoadDensities(ViolinPlot.PD.PointCount, ViolinPlot.PD.NumGroups, AxisValue, AxisGroup, AxisGroup1, DensityValues, TraceDetails)
 
                 'Normalize KDE to max(density)=1
                 Dim g As Integer

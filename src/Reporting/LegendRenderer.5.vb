@@ -575,22 +575,22 @@ Namespace Reporting
             d.Meta.AxisExactLoc(Left) = ChartRenderer2.ComputeExactAxisLocation _
                                                  (d.Axis(certaintyXAxis).CrossesAxis, d.Axis(certaintyXAxis).ScaleOpposite, _
                                                   d.Axis(certaintyXAxis).LogBaseIdOpposite, d.Meta.AxisLineLoc(Left), _
-                                                  d.Meta.AxisLineLoc(Right), d.Meta.Intercept(d.Meta.iX), d.Meta.Slope(d.Meta.iX))
+                                                  d.Meta.AxisLineLoc(Right), d.Meta.Intercept(d.Meta.XAxisIndex), d.Meta.Slope(d.Meta.XAxisIndex))
 
             d.Meta.AxisExactLoc(Right) = ChartRenderer2.ComputeExactAxisLocation _
                                                   (d.Axis(certaintyYAxis).CrossesAxis, d.Axis(certaintyYAxis).ScaleOpposite, _
                                                    d.Axis(certaintyYAxis).LogBaseIdOpposite, d.Meta.AxisLineLoc(Right), _
-                                                   d.Meta.AxisLineLoc(Left), d.Meta.Intercept(d.Meta.iX), d.Meta.Slope(d.Meta.iX))
+                                                   d.Meta.AxisLineLoc(Left), d.Meta.Intercept(d.Meta.XAxisIndex), d.Meta.Slope(d.Meta.XAxisIndex))
 
             d.Meta.AxisExactLoc(Top) = ChartRenderer2.ComputeExactAxisLocation _
                                                 (d.Axis(numberYAxis).CrossesAxis, d.Axis(numberYAxis).ScaleOpposite, _
                                                  d.Axis(numberYAxis).LogBaseIdOpposite, d.Meta.AxisLineLoc(Top), _
-                                                 d.Meta.AxisLineLoc(Bottom), d.Meta.Intercept(d.Meta.iY), d.Meta.Slope(d.Meta.iY))
+                                                 d.Meta.AxisLineLoc(Bottom), d.Meta.Intercept(d.Meta.YAxisIndex), d.Meta.Slope(d.Meta.YAxisIndex))
 
             d.Meta.AxisExactLoc(Bottom) = ChartRenderer2.ComputeExactAxisLocation _
                                                   (d.Axis(numberXAxis).CrossesAxis, d.Axis(numberXAxis).ScaleOpposite, _
                                                    d.Axis(numberXAxis).LogBaseIdOpposite, d.Meta.AxisLineLoc(Bottom), _
-                                                   d.Meta.AxisLineLoc(Top), d.Meta.Intercept(d.Meta.iY), d.Meta.Slope(d.Meta.iY))
+                                                   d.Meta.AxisLineLoc(Top), d.Meta.Intercept(d.Meta.YAxisIndex), d.Meta.Slope(d.Meta.YAxisIndex))
 
 
         End Sub

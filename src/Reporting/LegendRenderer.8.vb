@@ -51,8 +51,8 @@ Partial Module LegendRenderer
 
             Legend.InitializeMargins()
             Labs.Reset()
-            PD.Reset()
-            Meta.Reset()
+            PD.AllocateArrays()
+            Meta.AllocateArrays()
             Ex.Version = 0
             Ex.Custom = 0
             ' Sample layout sizes. One factor gives 4 groups of 1 subgroup, or 1 group for
@@ -283,20 +283,20 @@ Partial Module LegendRenderer
             ' Add text on the median line.
             DataLabelPosition = 4 ' middle of median
             DataLabel.Assign(0, "")
-            DataLabel.SetPosition(14)
+            DataLabel.ApplyLayoutPreset(14)
 
             ' Box
             Labs.Title1(2).SetText(1, StringTable.ReadString(564964))
-            Labs.Title1(2).SetPosition(2)
+            Labs.Title1(2).ApplyLayoutPreset(2)
             Labs.Title2(2).SetText(1, StringTable.ReadString(230843))
-            Labs.Title2(2).SetPosition(2)
+            Labs.Title2(2).ApplyLayoutPreset(2)
             LabelSetup.ApplyDefaultTitles(Labs)
 
             ' X Axis Label
             Select Case e
                 Case _ProcDataInputType.MeansPlot, _ProcDataInputType.DiffsPlot, _ProcDataInputType.DiffsPlot1
                     Labs.Title1(3).SetText(1, StringTable.ReadString(565694))
-                    Labs.Title1(3).SetPosition(2)
+                    Labs.Title1(3).ApplyLayoutPreset(2)
             End Select
 
             ' LegendBP
@@ -311,8 +311,8 @@ Partial Module LegendRenderer
                 With LegendBP.Lab(Groups)
                     .TxT.Assign(1, StringTable.ReadString(565701) & Groups.ToString)
                     .Title.SetCaption(1, StringTable.ReadString(97105))
-                    .TxT.SetPosition(2)
-                    .Title.SetPosition(2)
+                    .TxT.ApplyLayoutPreset(2)
+                    .Title.ApplyLayoutPreset(2)
                     .SymbolSize = 100
                     .Width = 100
                     .Show = 1
@@ -358,9 +358,9 @@ Partial Module LegendRenderer
             ' is used.
             F = CellClassifier.ChooseByFlag(NumFactors, F, StringTable.ReadString(564978))
             Legend.Label.SetCaption(1, F)
-            Legend.Label.SetPosition(5)
+            Legend.Label.ApplyLayoutPreset(5)
             Legend.Label2.SetCaption(0, StringTable.ReadString(29079))
-            Legend.Label2.SetPosition(5)
+            Legend.Label2.ApplyLayoutPreset(5)
 
             Legend.ShiftH = 0
             Legend.ShiftV = 0
@@ -617,18 +617,18 @@ Partial Module LegendRenderer
                 End Select
             End If
             Axis(0).Label.SetText(1, F) ' Y axis
-            Axis(0).Label.SetPosition(8) ' Offset value is overwriten by the axis label position table.
+            Axis(0).Label.ApplyLayoutPreset(8) ' Offset value is overwriten by the axis label position table.
             ' The order of overwrites is symetric so that the axis and axes labels alternate sides.
-            Axis(0).Label.SetPosition(6)
+            Axis(0).Label.ApplyLayoutPreset(6)
             Axis(1).Label.SetText(0, F) ' Y axis 2
-            Axis(1).Label.SetPosition(8)
-            Axis(1).Label.SetPosition(7)
+            Axis(1).Label.ApplyLayoutPreset(8)
+            Axis(1).Label.ApplyLayoutPreset(7)
             Axis(2).Label.SetText(0, StringTable.ReadString(564971)) ' X axis
-            Axis(2).Label.SetPosition(7)
-            Axis(2).Label.SetPosition(8)
+            Axis(2).Label.ApplyLayoutPreset(7)
+            Axis(2).Label.ApplyLayoutPreset(8)
             Axis(3).Label.SetText(1, StringTable.ReadString(564971))
-            Axis(3).Label.SetPosition(6)
-            Axis(3).Label.SetPosition(8)
+            Axis(3).Label.ApplyLayoutPreset(6)
+            Axis(3).Label.ApplyLayoutPreset(8)
 
             ' REF
             With Axis(0) ' Vertical axis
@@ -650,8 +650,8 @@ Partial Module LegendRenderer
                 .Ref.MinLineStr = ""
                 .Ref.MinRefPtStr = ""
                 .Ref.Label.SetFormat(1, "")
-                .Ref.Label.SetPosition(3)
-                .Ref.Label.SetPosition(4)
+                .Ref.Label.ApplyLayoutPreset(3)
+                .Ref.Label.ApplyLayoutPreset(4)
                 .Ref.Format.Initialize(0)
                 .Ref.Characters = 8
                 .Ref.NumRefs = 0
@@ -691,8 +691,8 @@ Partial Module LegendRenderer
                 .Ref.MinLineStr = ""
                 .Ref.MinRefPtStr = ""
                 .Ref.Label.SetFormat(1, "")
-                .Ref.Label.SetPosition(4)
-                .Ref.Label.SetPosition(3)
+                .Ref.Label.ApplyLayoutPreset(4)
+                .Ref.Label.ApplyLayoutPreset(3)
                 .Ref.Format.Initialize(0)
                 .Ref.Characters = 8
                 .Ref.NumRefs = 0

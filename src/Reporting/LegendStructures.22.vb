@@ -87,7 +87,7 @@ Partial Friend Module LegendStructures
                 Next n
                 ' From here the layout is fixed at 66 tokens. The total count is 83 + NumLines +
                 ' NumOrder + 1. For example, NumLines = 2 and NumOrder = 3 give 89 tokens.
-                j += 1 : PlotData.LoadFromString(t(j))
+                j += 1 : PlotData.Parse(t(j))
                 j += 1 : Symbols.Deserialize(t(j))
                 j += 1 : ExtraSymbols.Deserialize(t(j))
                 ' CDbl, CInt and CSng throw if the parsed value does not fit the target type. CInt

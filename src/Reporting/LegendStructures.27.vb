@@ -189,7 +189,7 @@ Namespace Reporting
                 Next
 
                 idx += 1
-                Call PointDefaults.LoadFromString(fields(idx))
+                Call PointDefaults.Parse(fields(idx))
 
                 idx += 1
                 Call CLInd.Parse(fields(idx))
@@ -494,7 +494,7 @@ Namespace Reporting
                 Next
 
                 idx += 1
-                Call PointDefaults.LoadFromString(fields(idx))
+                Call PointDefaults.Parse(fields(idx))
 
                 idx += 1
                 Call CLInd.Parse(fields(idx))

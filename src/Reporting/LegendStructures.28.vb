@@ -99,7 +99,7 @@ Partial Module LegendStructures
                 For m = 0 To NumPaintListBoxOrder
                     j = j + 1 : PaintListBoxOrder(m) = CInt(NumberParser2.ParseNumericText(e(j)))
                 Next m
-                j = j + 1 : PointDefaults.LoadFromString(e(j))
+                j = j + 1 : PointDefaults.Parse(e(j))
                 j = j + 1 : CLInd.Deserialize(e(j))
                 j = j + 1 : CLMean.Deserialize(e(j))
                 j = j + 1 : ConBand.Deserialize(e(j))

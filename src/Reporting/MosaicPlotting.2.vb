@@ -27,7 +27,7 @@ Partial Module MosaicPlotting
 
         'Setup graphical parameters
         MP.Meta.InitializeAxes(MP.PD.Orientation)
-        MP.PD.Initialize()
+        MP.PD.AllocateArrays()
         AxisHelper.ApplyAxisLabels(MP.Axis, MosaicIn.SPL.Labels)
 
         Dim i As Integer
@@ -231,7 +231,7 @@ Partial Module MosaicPlotting
                 'Supply limits if necessary
                 Ymin = 0.0
                 Ymax = 100.0
-                MP.PD.N = n
+                MP.PD.PointCount = n
                 ' With no rows, Xo and Yo are still 0, so both ranges become 0..1.
                 If n = 0 Then
                     Xmin = Xo

@@ -21,7 +21,7 @@ Partial Module MosaicPlotting
 		Mos.Meta.InitializeAxes(Mos.PD.Orientation)
 
 		'Initialize the plot defaults
-		Mos.PD.InitializePlotDefaults()
+		Mos.PD.AllocateArrays()
 
 		'Initialize the axis parameters
 		AxisHelper.InitializeAxisParms(Mos.Axis, Inp.SPL.Labels)
@@ -221,7 +221,7 @@ Partial Module MosaicPlotting
 				' above.
 				YMax = 100
 				YMin = 0
-				Mos.PD.N = PN
+				Mos.PD.PointCount = PN
 
 				' PN counts every row, so it is 0 only with no rows. XVal and YVal are then still
 				' 0, and both ranges become 0 to 1 so they are never empty.

@@ -36,7 +36,7 @@ Partial Module MosaicPlotting
         e.Meta.InitializeAxes(e.PD.Orientation)
 
         'initialize local ParmSets
-        e.PD.InitializeParms()
+        e.PD.AllocateArrays()
 
         AxisHelper.InitializeAxisLabels(e.Axis, d.SPL.Labels)
 
@@ -279,7 +279,7 @@ Partial Module MosaicPlotting
                 Ymax = 100
                 Ymin = 0.0#
 
-                e.PD.N = iout
+                e.PD.PointCount = iout
                 ' With no rows, XOut and YOut are still 0, so both ranges become 0 to 1 and not an
                 ' empty range.
                 If iout = 0 Then

@@ -11,7 +11,7 @@ Partial Module MosaicPlotting
     ''' labels. Nothing is drawn without data or without at least one group on each factor.
     ''' </summary>
     Private Sub DrawTwoWayMosaic(d As Integer, e As MosaicPlotStructure, ByRef g As System.Drawing.Graphics)
-        If e.PD.N < 1 Or e.MPD.NumGrp1s < 1 Or e.MPD.NumGrp2s < 1 Then
+        If e.PD.PointCount < 1 Or e.MPD.NumGrp1s < 1 Or e.MPD.NumGrp2s < 1 Then
             Exit Sub
         End If
 
@@ -65,7 +65,7 @@ Partial Module MosaicPlotting
         End If
         ' calculate the bar height   (chart background height /chart height) * num of bars stacked
         ' or number of groups
-        LocClusters.RegionHeight = Abs(e.Meta.AxisLoc(e.Meta.LoGrp) - e.Meta.AxisLoc(e.Meta.HiGrp)) * e.MPD.NumGrp2s / Width
+        LocClusters.RegionHeight = Abs(e.Meta.AxisLoc(e.Meta.LowGroup) - e.Meta.AxisLoc(e.Meta.HighGroup)) * e.MPD.NumGrp2s / Width
         If LocClusters.RegionHeight < 1 Then
             LocClusters.RegionHeight = 1
         End If
@@ -77,7 +77,7 @@ Partial Module MosaicPlotting
 
         ' Maps 0..100 percent onto the group axis span. For example, a span of 400 gives 4 units
         ' per percent. The sign flip under rotation makes segments grow the other way.
-        LocsPerValY = Abs(e.Meta.AxisLoc(e.Meta.HiGrp) - e.Meta.AxisLoc(e.Meta.LoGrp)) / DivideErrorBarWidthBy
+        LocsPerValY = Abs(e.Meta.AxisLoc(e.Meta.HighGroup) - e.Meta.AxisLoc(e.Meta.LowGroup)) / DivideErrorBarWidthBy
 
         ' fix it for rotation
         If e.Meta.Rotated = True Then LocsPerValY = -(LocsPerValY)
@@ -164,11 +164,11 @@ Partial Module MosaicPlotting
                     ' range, unless DataLabelPosition is 2.
                     DoLabel = (Total >= e.Axis(e.Meta.LoNum).Ref.Minimum And Total <= e.Axis(e.Meta.LoNum).Ref.Maximum)
 
-                    BarVal1 = e.Meta.AxisLoc(e.Meta.LoGrp)
-                    TotalLoc = e.Meta.AxisLoc(e.Meta.LoGrp) - (Total * LocsPerValY)
+                    BarVal1 = e.Meta.AxisLoc(e.Meta.LowGroup)
+                    TotalLoc = e.Meta.AxisLoc(e.Meta.LowGroup) - (Total * LocsPerValY)
                     ' RctTop is an Integer, so segment bottoms after the first snap to whole units
                     ' while Top keeps its fractions.
-                    RctTop = e.Meta.AxisLoc(e.Meta.LoGrp) - (RctBottom * LocsPerValY)
+                    RctTop = e.Meta.AxisLoc(e.Meta.LowGroup) - (RctBottom * LocsPerValY)
                     ' The first segment sits on the axis base, and later ones sit on the previous
                     ' segment's top. Width now carries the segment's lower percentage, which is 0
                     ' for the first, for label placement.
@@ -179,7 +179,7 @@ Partial Module MosaicPlotting
                         LocClusters.Bottom = RctTop
                         Width = RctBottom
                     End If
-                    LocClusters.Top = e.Meta.AxisLoc(e.Meta.LoGrp) - (Total * LocsPerValY)
+                    LocClusters.Top = e.Meta.AxisLoc(e.Meta.LowGroup) - (Total * LocsPerValY)
 
                     Call LegendDrawing.ComputeSpacedRange(LocClusters.RegionHeight, LocClusters.Top, LocClusters.Bottom, e.MPD.NumGrp2s, e.Gap2, LocGroups.Top, LocGroups.Bottom)
 
@@ -221,7 +221,7 @@ Partial Module MosaicPlotting
     ''' factor. d selects the layer the same way: 4, 5 or 6.
     ''' </summary>
     Private Sub DrawThreeWayMosaic(d As Integer, e As MosaicPlotStructure, ByRef g As System.Drawing.Graphics)
-        If e.PD.N < 1 Or e.MPD.NumGrp1s < 1 Or e.MPD.NumGrp2s < 1 Or e.MPD.NumGrp3s < 1 Then
+        If e.PD.PointCount < 1 Or e.MPD.NumGrp1s < 1 Or e.MPD.NumGrp2s < 1 Or e.MPD.NumGrp3s < 1 Then
             Exit Sub
         End If
 
@@ -277,7 +277,7 @@ Partial Module MosaicPlotting
         End If
         ' calculate the bar height   (chart background height /chart height) * num of bars stacked
         ' or number of groups
-        LocClusters.RegionHeight = Abs(e.Meta.AxisLoc(e.Meta.LoGrp) - e.Meta.AxisLoc(e.Meta.HiGrp)) * e.MPD.NumGrp2s / Width
+        LocClusters.RegionHeight = Abs(e.Meta.AxisLoc(e.Meta.LowGroup) - e.Meta.AxisLoc(e.Meta.HighGroup)) * e.MPD.NumGrp2s / Width
         If LocClusters.RegionHeight < 1 Then
             LocClusters.RegionHeight = 1
         End If
@@ -287,7 +287,7 @@ Partial Module MosaicPlotting
         Dim LocsPerValY As Double
         Dim LocsPerValX As Double
 
-        LocsPerValY = Abs(e.Meta.AxisLoc(e.Meta.HiGrp) - e.Meta.AxisLoc(e.Meta.LoGrp)) / DivideErrorBarWidthBy
+        LocsPerValY = Abs(e.Meta.AxisLoc(e.Meta.HighGroup) - e.Meta.AxisLoc(e.Meta.LowGroup)) / DivideErrorBarWidthBy
 
         ' fix it for rotation
         If e.Meta.Rotated = True Then LocsPerValY = -(LocsPerValY)
@@ -363,9 +363,9 @@ Partial Module MosaicPlotting
                     DoLabel = (Total >= e.Axis(e.Meta.LoNum).Ref.Minimum And Total <= e.Axis(e.Meta.LoNum).Ref.Maximum)
 
 
-                    BarVal1 = e.Meta.AxisLoc(e.Meta.LoGrp)
-                    TotalLoc = e.Meta.AxisLoc(e.Meta.LoGrp) - (Total * LocsPerValY)
-                    RctTop = e.Meta.AxisLoc(e.Meta.LoGrp) - (RctBottom * LocsPerValY)
+                    BarVal1 = e.Meta.AxisLoc(e.Meta.LowGroup)
+                    TotalLoc = e.Meta.AxisLoc(e.Meta.LowGroup) - (Total * LocsPerValY)
+                    RctTop = e.Meta.AxisLoc(e.Meta.LowGroup) - (RctBottom * LocsPerValY)
                     If Looper2 = 1 Then
                         LocClusters.Bottom = BarVal1
                         Width = 0
@@ -373,7 +373,7 @@ Partial Module MosaicPlotting
                         LocClusters.Bottom = RctTop
                         Width = RctBottom
                     End If
-                    LocClusters.Top = e.Meta.AxisLoc(e.Meta.LoGrp) - (Total * LocsPerValY)
+                    LocClusters.Top = e.Meta.AxisLoc(e.Meta.LowGroup) - (Total * LocsPerValY)
 
                     Call LegendDrawing.ComputeSpacedRange(LocClusters.RegionHeight, LocClusters.Top, LocClusters.Bottom, e.MPD.NumGrp2s, e.Gap2, LocGroups.Top, LocGroups.Bottom)
 

@@ -5,7 +5,7 @@ Partial Module MosaicPlotting
 
         ' Nothing is drawn unless there are data and every factor has at least one level; the
         ' loops and divisions below rely on this.
-        If Mosaic.PD.N < 1 Or Mosaic.MPD.NumGrp1s < 1 Or Mosaic.MPD.NumGrp2s < 1 Or Mosaic.MPD.NumGrp3s < 1 Or Mosaic.MPD.NumGrp4s < 1 Then
+        If Mosaic.PD.PointCount < 1 Or Mosaic.MPD.NumGrp1s < 1 Or Mosaic.MPD.NumGrp2s < 1 Or Mosaic.MPD.NumGrp3s < 1 Or Mosaic.MPD.NumGrp4s < 1 Then
             Exit Sub
         End If
 
@@ -38,7 +38,7 @@ Partial Module MosaicPlotting
         ' Offset converts a percentage into axis units: 0-100 spans the whole group axis. For an
         ' axis length of 500, Offset is 5. It is negated below for rotated charts so the bars grow
         ' the other way.
-        Offset = (Math.Abs(Mosaic.Meta.AxisLoc(Mosaic.Meta.HiGrp) - Mosaic.Meta.AxisLoc(Mosaic.Meta.LoGrp)) / LetterHt)
+        Offset = (Math.Abs(Mosaic.Meta.AxisLoc(Mosaic.Meta.HighGroup) - Mosaic.Meta.AxisLoc(Mosaic.Meta.LowGroup)) / LetterHt)
 
         If Mosaic.Meta.Rotated Then
             Offset = -Offset
@@ -53,7 +53,7 @@ Partial Module MosaicPlotting
         If Region.RegionWidth < 1 Then
             Region.RegionWidth = 1
         End If
-        Region.RegionHeight = Math.Abs(Mosaic.Meta.AxisLoc(Mosaic.Meta.LoGrp) - Mosaic.Meta.AxisLoc(Mosaic.Meta.HiGrp)) * Mosaic.MPD.NumGrp2s / WholeWidth
+        Region.RegionHeight = Math.Abs(Mosaic.Meta.AxisLoc(Mosaic.Meta.LowGroup) - Mosaic.Meta.AxisLoc(Mosaic.Meta.HighGroup)) * Mosaic.MPD.NumGrp2s / WholeWidth
         If Region.RegionHeight < 1 Then
             Region.RegionHeight = 1
         End If
@@ -142,9 +142,9 @@ Partial Module MosaicPlotting
                     ' A label is drawn only when the column's cumulative percentage lies within
                     ' the value axis range, unless DataLabelPosition is 2.
                     YStart = (TotalVertWidth >= Mosaic.Axis(Mosaic.Meta.LoNum).Ref.Minimum And TotalVertWidth <= Mosaic.Axis(Mosaic.Meta.LoNum).Ref.Maximum)
-                    YEnd = Mosaic.Meta.AxisLoc(Mosaic.Meta.LoGrp)
-                    G2TopX = Mosaic.Meta.AxisLoc(Mosaic.Meta.LoGrp) - TotalVertWidth * Offset
-                    G2BotX = Mosaic.Meta.AxisLoc(Mosaic.Meta.LoGrp) - TotalHorWidth * Offset
+                    YEnd = Mosaic.Meta.AxisLoc(Mosaic.Meta.LowGroup)
+                    G2TopX = Mosaic.Meta.AxisLoc(Mosaic.Meta.LowGroup) - TotalVertWidth * Offset
+                    G2BotX = Mosaic.Meta.AxisLoc(Mosaic.Meta.LowGroup) - TotalHorWidth * Offset
 
                     If Grp2 = 1 Then
                         Region.Bottom = YEnd
@@ -152,7 +152,7 @@ Partial Module MosaicPlotting
                         Region.Bottom = G2BotX
                     End If
 
-                    Region.Top = Mosaic.Meta.AxisLoc(Mosaic.Meta.LoGrp) - TotalVertWidth * Offset
+                    Region.Top = Mosaic.Meta.AxisLoc(Mosaic.Meta.LowGroup) - TotalVertWidth * Offset
                     LegendDrawing.ComputeSpacedRange(Region.RegionHeight, Region.Top, Region.Bottom, Mosaic.MPD.NumGrp2s, Mosaic.Gap2, SubRegion.Top, SubRegion.Bottom)
 
                     ColRegion.Bottom = SubRegion.Bottom

@@ -390,10 +390,10 @@ Partial Module MosaicPlotting
         ' These calls need the final line locations of both opposing axes, so they must stay after
         ' all layout. Left and right use the X intercept and slope; top and bottom use the Y ones.
         ' Each call passes its own line first, then the opposite one.
-        plot.Meta.AxisExactLoc(leftSide) = ChartRenderer2.ResolveAxisOffset(plot.Axis(leftAxis).CrossesAxis, plot.Axis(leftAxis).ScaleOpposite, plot.Axis(leftAxis).LogBaseIdOpposite, plot.Meta.AxisLineLoc(leftSide), plot.Meta.AxisLineLoc(rightSide), plot.Meta.Intercept(plot.Meta.iX), plot.Meta.Slope(plot.Meta.iX))
-        plot.Meta.AxisExactLoc(rightSide) = ChartRenderer2.ResolveAxisOffset(plot.Axis(rightAxis).CrossesAxis, plot.Axis(rightAxis).ScaleOpposite, plot.Axis(rightAxis).LogBaseIdOpposite, plot.Meta.AxisLineLoc(rightSide), plot.Meta.AxisLineLoc(leftSide), plot.Meta.Intercept(plot.Meta.iX), plot.Meta.Slope(plot.Meta.iX))
-        plot.Meta.AxisExactLoc(topSide) = ChartRenderer2.ResolveAxisOffset(plot.Axis(topAxis).CrossesAxis, plot.Axis(topAxis).ScaleOpposite, plot.Axis(topAxis).LogBaseIdOpposite, plot.Meta.AxisLineLoc(topSide), plot.Meta.AxisLineLoc(bottomSide), plot.Meta.Intercept(plot.Meta.iY), plot.Meta.Slope(plot.Meta.iY))
-        plot.Meta.AxisExactLoc(bottomSide) = ChartRenderer2.ResolveAxisOffset(plot.Axis(bottomAxis).CrossesAxis, plot.Axis(bottomAxis).ScaleOpposite, plot.Axis(bottomAxis).LogBaseIdOpposite, plot.Meta.AxisLineLoc(bottomSide), plot.Meta.AxisLineLoc(topSide), plot.Meta.Intercept(plot.Meta.iY), plot.Meta.Slope(plot.Meta.iY))
+        plot.Meta.AxisExactLoc(leftSide) = ChartRenderer2.ResolveAxisOffset(plot.Axis(leftAxis).CrossesAxis, plot.Axis(leftAxis).ScaleOpposite, plot.Axis(leftAxis).LogBaseIdOpposite, plot.Meta.AxisLineLoc(leftSide), plot.Meta.AxisLineLoc(rightSide), plot.Meta.Intercept(plot.Meta.XAxisIndex), plot.Meta.Slope(plot.Meta.XAxisIndex))
+        plot.Meta.AxisExactLoc(rightSide) = ChartRenderer2.ResolveAxisOffset(plot.Axis(rightAxis).CrossesAxis, plot.Axis(rightAxis).ScaleOpposite, plot.Axis(rightAxis).LogBaseIdOpposite, plot.Meta.AxisLineLoc(rightSide), plot.Meta.AxisLineLoc(leftSide), plot.Meta.Intercept(plot.Meta.XAxisIndex), plot.Meta.Slope(plot.Meta.XAxisIndex))
+        plot.Meta.AxisExactLoc(topSide) = ChartRenderer2.ResolveAxisOffset(plot.Axis(topAxis).CrossesAxis, plot.Axis(topAxis).ScaleOpposite, plot.Axis(topAxis).LogBaseIdOpposite, plot.Meta.AxisLineLoc(topSide), plot.Meta.AxisLineLoc(bottomSide), plot.Meta.Intercept(plot.Meta.YAxisIndex), plot.Meta.Slope(plot.Meta.YAxisIndex))
+        plot.Meta.AxisExactLoc(bottomSide) = ChartRenderer2.ResolveAxisOffset(plot.Axis(bottomAxis).CrossesAxis, plot.Axis(bottomAxis).ScaleOpposite, plot.Axis(bottomAxis).LogBaseIdOpposite, plot.Meta.AxisLineLoc(bottomSide), plot.Meta.AxisLineLoc(topSide), plot.Meta.Intercept(plot.Meta.YAxisIndex), plot.Meta.Slope(plot.Meta.YAxisIndex))
     End Sub
 End Module
 End Namespace

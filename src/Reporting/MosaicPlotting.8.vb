@@ -569,7 +569,7 @@ Partial Module MosaicPlotting
         axisMin = plot.Axis(plot.Meta.LoNum).Ref.Minimum
         axisMax = plot.Axis(plot.Meta.LoNum).Ref.Maximum
         If (plot.NumExtensionLines > 0) Then
-            With plot.Axis(plot.Meta.LoGrp)
+            With plot.Axis(plot.Meta.LowGroup)
                 If (.Line.Active <> 0) Then
                     ' When the axis crosses at a numeric value, the extension line is suppressed
                     ' where it would lie exactly on that crossing.
@@ -585,7 +585,7 @@ Partial Module MosaicPlotting
                         ' opposite group axis extends. A line below the minimum is always
                         ' suppressed.
                         If (lineValue = axisMin) Then
-                            If plot.Meta.iExtend(plot.Meta.HiGrp) = 0 Then
+                            If plot.Meta.iExtend(plot.Meta.HighGroup) = 0 Then
                                 result = False
                             End If
                         ElseIf (lineValue < axisMin) Then
@@ -595,7 +595,7 @@ Partial Module MosaicPlotting
                 End If
             End With
 
-            With plot.Axis(plot.Meta.HiGrp)
+            With plot.Axis(plot.Meta.HighGroup)
                 If (.Line.Active <> 0) Then
                     If IsNumeric(.CrossesAxis) Then
                         Dim crossText As Object
@@ -606,7 +606,7 @@ Partial Module MosaicPlotting
                         If crossValue = lineValue Then result = False
                     Else
                         If (lineValue = axisMax) Then
-                            If plot.Meta.iExtend(plot.Meta.LoGrp) = 0 Then
+                            If plot.Meta.iExtend(plot.Meta.LowGroup) = 0 Then
                                 result = False
                             End If
                         ElseIf (lineValue > axisMax) Then

@@ -109,7 +109,7 @@ Namespace Reporting
             Next k
 
             PL.Meta.InitializeAxes(PL.PD.Orientation)
-            PL.PD.ResetData()
+            PL.PD.AllocateArrays()
 
             ' This must run before the data loop, which reads and rescales each row's ErrY and
             ' ErrX.
@@ -946,8 +946,8 @@ Namespace Reporting
                         If Worker.CancellationPending Then Return
                     End If
 
-                    PL.PD.N = NumPts
-                    PL.PD.LogScale(PL.PD.iX) = PL.Axis(2).Scale
+                    PL.PD.PointCount = NumPts
+                    PL.PD.LogScale(PL.PD.IndexX) = PL.Axis(2).Scale
                     PL.Axis(2).Ref.DataMax = MaxX
                     PL.Axis(2).Ref.DataMin = MinX
                     PL.Axis(3).Ref.DataMax = MaxX
@@ -1189,7 +1189,7 @@ Namespace Reporting
 
                     AxisScaling.SetAxisLines(PL)
 
-                    PL.PD.LogScale(PL.PD.iY) = PL.Axis(0).Scale
+                    PL.PD.LogScale(PL.PD.IndexY) = PL.Axis(0).Scale
 
                     ApplyAxisScale(PL.Axis(0), PL.Axis(1), MinY, MaxY, False)
 

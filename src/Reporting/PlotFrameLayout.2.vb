@@ -22,7 +22,7 @@ Partial Module PlotFrameLayout
 
 		plot.Meta.InitializeAxes(plot.PlotData.Orientation)
 
-		plot.PlotData.InitializeData()
+		plot.PlotData.AllocateArrays()
 
 		plot.PlotSubType = plotIn.SPL.PlotSubType
 
@@ -550,10 +550,10 @@ Partial Module PlotFrameLayout
 
 				' N counts every kept row, including those kept out of the group runs by the
 				' marker check.
-				plot.PlotData.N = pointCount
+				plot.PlotData.PointCount = pointCount
 
 
-				plot.PlotData.LogScale(plot.PlotData.iX) = plot.Axis(2).Scale
+				plot.PlotData.LogScale(plot.PlotData.IndexX) = plot.Axis(2).Scale
 
 				' GSPlotType 1 to 3 anchor the X range at 0 whatever the smallest x read. Other
 				' types keep the data minimum.
@@ -594,7 +594,7 @@ Partial Module PlotFrameLayout
 
 				AxisScaling.SetAxisLines(plot)
 
-				plot.PlotData.LogScale(plot.PlotData.iY) = plot.Axis(0).Scale
+				plot.PlotData.LogScale(plot.PlotData.IndexY) = plot.Axis(0).Scale
 				PlotFormFactory.ApplyAxisScale(plot.Axis(0), plot.Axis(1), yMin, yMax, False)
 
 				If (worker.CancellationPending) Then

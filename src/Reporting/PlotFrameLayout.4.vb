@@ -457,10 +457,10 @@ Partial Module PlotFrameLayout
         ' Each call needs the AxisLineLoc of both its own axis and the opposite one, so these must
         ' run last. The left and right axes use the iX intercept and slope; the top and bottom
         ' axes use iY.
-        plot.Meta.AxisExactLoc(0) = ChartRenderer2.ResolveAxisOffset(plot.Axis(0).CrossesAxis, plot.Axis(0).ScaleOpposite, plot.Axis(0).LogBaseIdOpposite, plot.Meta.AxisLineLoc(0), plot.Meta.AxisLineLoc(1), plot.Meta.Intercept(plot.Meta.iX), plot.Meta.Slope(plot.Meta.iX))
-        plot.Meta.AxisExactLoc(1) = ChartRenderer2.ResolveAxisOffset(plot.Axis(1).CrossesAxis, plot.Axis(1).ScaleOpposite, plot.Axis(1).LogBaseIdOpposite, plot.Meta.AxisLineLoc(1), plot.Meta.AxisLineLoc(0), plot.Meta.Intercept(plot.Meta.iX), plot.Meta.Slope(plot.Meta.iX))
-        plot.Meta.AxisExactLoc(2) = ChartRenderer2.ResolveAxisOffset(plot.Axis(2).CrossesAxis, plot.Axis(2).ScaleOpposite, plot.Axis(2).LogBaseIdOpposite, plot.Meta.AxisLineLoc(2), plot.Meta.AxisLineLoc(3), plot.Meta.Intercept(plot.Meta.iY), plot.Meta.Slope(plot.Meta.iY))
-        plot.Meta.AxisExactLoc(3) = ChartRenderer2.ResolveAxisOffset(plot.Axis(3).CrossesAxis, plot.Axis(3).ScaleOpposite, plot.Axis(3).LogBaseIdOpposite, plot.Meta.AxisLineLoc(3), plot.Meta.AxisLineLoc(2), plot.Meta.Intercept(plot.Meta.iY), plot.Meta.Slope(plot.Meta.iY))
+        plot.Meta.AxisExactLoc(0) = ChartRenderer2.ResolveAxisOffset(plot.Axis(0).CrossesAxis, plot.Axis(0).ScaleOpposite, plot.Axis(0).LogBaseIdOpposite, plot.Meta.AxisLineLoc(0), plot.Meta.AxisLineLoc(1), plot.Meta.Intercept(plot.Meta.XAxisIndex), plot.Meta.Slope(plot.Meta.XAxisIndex))
+        plot.Meta.AxisExactLoc(1) = ChartRenderer2.ResolveAxisOffset(plot.Axis(1).CrossesAxis, plot.Axis(1).ScaleOpposite, plot.Axis(1).LogBaseIdOpposite, plot.Meta.AxisLineLoc(1), plot.Meta.AxisLineLoc(0), plot.Meta.Intercept(plot.Meta.XAxisIndex), plot.Meta.Slope(plot.Meta.XAxisIndex))
+        plot.Meta.AxisExactLoc(2) = ChartRenderer2.ResolveAxisOffset(plot.Axis(2).CrossesAxis, plot.Axis(2).ScaleOpposite, plot.Axis(2).LogBaseIdOpposite, plot.Meta.AxisLineLoc(2), plot.Meta.AxisLineLoc(3), plot.Meta.Intercept(plot.Meta.YAxisIndex), plot.Meta.Slope(plot.Meta.YAxisIndex))
+        plot.Meta.AxisExactLoc(3) = ChartRenderer2.ResolveAxisOffset(plot.Axis(3).CrossesAxis, plot.Axis(3).ScaleOpposite, plot.Axis(3).LogBaseIdOpposite, plot.Meta.AxisLineLoc(3), plot.Meta.AxisLineLoc(2), plot.Meta.Intercept(plot.Meta.YAxisIndex), plot.Meta.Slope(plot.Meta.YAxisIndex))
     End Sub
 
 End Module

@@ -100,7 +100,7 @@ Partial Module PlotLayout
         ' Set all default values so you don't have to check if they
         '   are set to default throughout the rest of the program
         ' ---------------------------------------------------------
-        BA.PD.SetDefaults()
+        BA.PD.AllocateArrays()
 
         BA.PlotSubType = CType(BAIn.SPL.PlotSubType, Enums._PlotSubType)
 
@@ -764,7 +764,7 @@ Partial Module PlotLayout
 
                 ' Include the agreement lines in the vertical range
                 ' -------------------------------------------------
-                BA.PD.N = NN
+                BA.PD.PointCount = NN
                 ' The agreement lines widen the vertical range only when more than one row was
                 ' kept. Each value counts only when its line or fill is active.
                 If NN > 1 Then
@@ -789,7 +789,7 @@ Partial Module PlotLayout
 
                 ' Set up the horizontal axes
                 ' --------------------------
-                BA.PD.LogScale(BA.PD.iX) = BA.Axis(2).Scale
+                BA.PD.LogScale(BA.PD.IndexX) = BA.Axis(2).Scale
                 BA.Axis(2).Ref.DataMax = XMax
                 BA.Axis(2).Ref.DataMin = XMin
                 BA.Axis(3).Ref.DataMax = XMax
@@ -980,7 +980,7 @@ Partial Module PlotLayout
                 ' -------------------------
                 AxisScaling.SetAxisLines(BA)
 
-                BA.PD.LogScale(BA.PD.iY) = BA.Axis(0).Scale
+                BA.PD.LogScale(BA.PD.IndexY) = BA.Axis(0).Scale
                 PlotFormFactory.ApplyAxisScale(BA.Axis(0), BA.Axis(1), YMin, YMax, False)
                 If Worker.CancellationPending Then Exit Sub
 

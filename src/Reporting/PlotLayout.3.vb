@@ -582,19 +582,19 @@ Partial Module PlotLayout
         d.Meta.AxisExactLoc(0) = ChartRenderer2.ResolveAxisOffset(d.Axis(0).CrossesAxis, _
                                                          d.Axis(0).ScaleOpposite, d.Axis(0).LogBaseIdOpposite, _
                                                          d.Meta.AxisLineLoc(0), d.Meta.AxisLineLoc(1), _
-                                                         d.Meta.Intercept(d.Meta.iX), d.Meta.Slope(d.Meta.iX))
+                                                         d.Meta.Intercept(d.Meta.XAxisIndex), d.Meta.Slope(d.Meta.XAxisIndex))
         d.Meta.AxisExactLoc(1) = ChartRenderer2.ResolveAxisOffset(d.Axis(1).CrossesAxis, _
                                                          d.Axis(1).ScaleOpposite, d.Axis(1).LogBaseIdOpposite, _
                                                          d.Meta.AxisLineLoc(1), d.Meta.AxisLineLoc(0), _
-                                                         d.Meta.Intercept(d.Meta.iX), d.Meta.Slope(d.Meta.iX))
+                                                         d.Meta.Intercept(d.Meta.XAxisIndex), d.Meta.Slope(d.Meta.XAxisIndex))
         d.Meta.AxisExactLoc(2) = ChartRenderer2.ResolveAxisOffset(d.Axis(2).CrossesAxis, _
                                                          d.Axis(2).ScaleOpposite, d.Axis(2).LogBaseIdOpposite, _
                                                          d.Meta.AxisLineLoc(2), d.Meta.AxisLineLoc(3), _
-                                                         d.Meta.Intercept(d.Meta.iY), d.Meta.Slope(d.Meta.iY))
+                                                         d.Meta.Intercept(d.Meta.YAxisIndex), d.Meta.Slope(d.Meta.YAxisIndex))
         d.Meta.AxisExactLoc(3) = ChartRenderer2.ResolveAxisOffset(d.Axis(3).CrossesAxis, _
                                                          d.Axis(3).ScaleOpposite, d.Axis(3).LogBaseIdOpposite, _
                                                          d.Meta.AxisLineLoc(3), d.Meta.AxisLineLoc(2), _
-                                                         d.Meta.Intercept(d.Meta.iY), d.Meta.Slope(d.Meta.iY))
+                                                         d.Meta.Intercept(d.Meta.YAxisIndex), d.Meta.Slope(d.Meta.YAxisIndex))
 
 
     End Sub

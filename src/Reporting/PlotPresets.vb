@@ -2149,7 +2149,7 @@ Module PlotPresets
             Next i
 
             Col = (Col + 1)
-            PD.LoadFromString(Parse(Col))
+            PD.Parse(Parse(Col))
 
             Col = (Col + 1)
             CLInd.Parse(Parse(Col))

@@ -10,7 +10,7 @@ Namespace Reporting
 
 			' At least one group is used, so the per-group style arrays and tick loops always have
 			' an entry.
-			Dim NumGrp As Integer = Sc.PD.NumGroups, N_Norm As Integer = Sc.PD.N
+			Dim NumGrp As Integer = Sc.PD.NumGroups, N_Norm As Integer = Sc.PD.PointCount
 			If NumGrp < 1 Then NumGrp = 1
 
 			' Arrays
@@ -123,8 +123,8 @@ Namespace Reporting
 
 				' Half of one bin's width in pixels. Abs on Y keeps the half-height positive when
 				' the Y slope is negative.
-				Ix1 = CInt(CLng((xMax - xMin) * Sc.Meta.Slope(Sc.Meta.iX) / iNumXBins) \ 2)
-				Iy1 = CInt(Math.Abs(CLng((yMax - yMin) * Sc.Meta.Slope(Sc.Meta.iY) / iNumYBins) \ 2))
+				Ix1 = CInt(CLng((xMax - xMin) * Sc.Meta.Slope(Sc.Meta.XAxisIndex) / iNumXBins) \ 2)
+				Iy1 = CInt(Math.Abs(CLng((yMax - yMin) * Sc.Meta.Slope(Sc.Meta.YAxisIndex) / iNumYBins) \ 2))
 				If Ix1 < Iy1 Then
 					iRange = Ix1
 				Else
@@ -140,10 +140,10 @@ Namespace Reporting
 				For xBin = 1 To iNumXBins
 					' Petals radiate from the bin centre, not from the individual points.
 					xloc = xMin + (xBin - 0.5) * dx
-					iXnum = CInt(xloc * Sc.Meta.Slope(Sc.Meta.iX) + Sc.Meta.Intercept(Sc.Meta.iX))
+					iXnum = CInt(xloc * Sc.Meta.Slope(Sc.Meta.XAxisIndex) + Sc.Meta.Intercept(Sc.Meta.XAxisIndex))
 					For yBin = 1 To iNumYBins
 						yloc = yMin + (yBin - 0.5) * dy
-						iYnum = CInt(yloc * Sc.Meta.Slope(Sc.Meta.iY) + Sc.Meta.Intercept(Sc.Meta.iY))
+						iYnum = CInt(yloc * Sc.Meta.Slope(Sc.Meta.YAxisIndex) + Sc.Meta.Intercept(Sc.Meta.YAxisIndex))
 						' The petal count is rounded up, so any nonempty cell draws at least one
 						' petal. Empty cells draw nothing.
 						NumberOfSub = PetCount(xBin, yBin) / NumberOfPetals

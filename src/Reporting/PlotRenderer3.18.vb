@@ -13,7 +13,7 @@ Partial Module PlotRenderer3
 
         ' PA is read from index 1 through N. It must therefore hold at least N + 1 entries, and
         ' index 0 is not used here.
-        NTotal = U.PD.N  'Number of plotted points
+        NTotal = U.PD.PointCount  'Number of plotted points
         ' GroupSize is raised to at least 1, so the per-group setup runs once even when no groups
         ' are defined.
         If GroupSize < 1 Then GroupSize = 1
@@ -82,9 +82,9 @@ Partial Module PlotRenderer3
             Dim HalfPi As Double = 1.570796326794895
             ' Half a bin in pixels, truncated by integer division. For example, a 45-pixel bin
             ' gives 22.
-            Dim HalfXBin As Integer = CInt(CLng((XRefMax - XRefMin) * U.Meta.Slope(U.Meta.iX) / U.Sun.NumXBins) \ 2)
+            Dim HalfXBin As Integer = CInt(CLng((XRefMax - XRefMin) * U.Meta.Slope(U.Meta.XAxisIndex) / U.Sun.NumXBins) \ 2)
             ' Abs keeps the Y half-bin positive when the Y slope is negative.
-            Dim HalfYBin As Integer = CInt(Math.Abs(CLng((YRefMax - YRefMin) * U.Meta.Slope(U.Meta.iY) / U.Sun.NumYBins) \ 2))
+            Dim HalfYBin As Integer = CInt(Math.Abs(CLng((YRefMax - YRefMin) * U.Meta.Slope(U.Meta.YAxisIndex) / U.Sun.NumYBins) \ 2))
             Dim Radius As Integer
             If HalfXBin < HalfYBin Then
                 Radius = HalfXBin
@@ -100,10 +100,10 @@ Partial Module PlotRenderer3
                 ' This is the centre of the bin in reference units. With minimum 0 and width 2,
                 ' bin 3 is centred at 5.
                 Dim XCenter As Double = XRefMin + (XBinNum - 0.5) * XBinWidth
-                Dim CenterX As Integer = CInt(XCenter * U.Meta.Slope(U.Meta.iX) + U.Meta.Intercept(U.Meta.iX))
+                Dim CenterX As Integer = CInt(XCenter * U.Meta.Slope(U.Meta.XAxisIndex) + U.Meta.Intercept(U.Meta.XAxisIndex))
                 For YBinNum = 1 To U.Sun.NumYBins
                     Dim YCenter As Double = YRefMin + (YBinNum - 0.5) * YBinWidth
-                    Dim CenterY As Integer = CInt(YCenter * U.Meta.Slope(U.Meta.iY) + U.Meta.Intercept(U.Meta.iY))
+                    Dim CenterY As Integer = CInt(YCenter * U.Meta.Slope(U.Meta.YAxisIndex) + U.Meta.Intercept(U.Meta.YAxisIndex))
                     Dim PetalRatio As Double = Counts(XBinNum, YBinNum) / PointsPerPetal
                     Dim NumPetals As Integer = CInt(Int(PetalRatio))
                     ' The petal count rounds up, so any non-empty cell shows at least one petal.

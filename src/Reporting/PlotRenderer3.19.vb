@@ -134,7 +134,7 @@ Partial Module PlotRenderer3
         Dim ix1, iy1 As Single
         Dim dx1, dy1 As Integer
         iNumGroups = PT.PlotData.NumGroups
-        iPlt = PT.PlotData.N
+        iPlt = PT.PlotData.PointCount
         ' A group count below 1 is treated as one group.
         If iNumGroups < 1 Then iNumGroups = 1
 

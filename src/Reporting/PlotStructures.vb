@@ -1284,7 +1284,7 @@ Namespace Reporting
             Order(iLine) = CInt(NumberParser2.ParseNumericText(sRead(j)))
           Next iLine
           j += 1
-          PlotData.LoadFromString(sRead(j))
+          PlotData.Parse(sRead(j))
           j += 1
           ExtraSymbols.Deserialize(sRead(j))
           j += 1
@@ -2360,7 +2360,7 @@ Namespace Reporting
             Order(iLine) = CInt(NumberParser2.ParseNumericText(sRead(j)))
           Next iLine
           j += 1
-          PlotData.LoadFromString(sRead(j))
+          PlotData.Parse(sRead(j))
           j += 1
           ExtraSymbols.Deserialize(sRead(j))
           j += 1

@@ -14,7 +14,7 @@ Namespace Reporting
             plot.CurveFitFlag = 2
             plotIn.SPL.CurveFitFlag = 2
             plot.Meta.InitializeAxes(plot.PlotData.Orientation)
-            plot.PlotData.Initialize()
+            plot.PlotData.AllocateArrays()
             plot.PlotSubType = CType(plotIn.SPL.PlotSubType, ZENDEZO.Enums._PlotSubType)
             plotIn.SPL.ShowAlpha = 1
             ' ShowAlpha was set to 1 just above, so Case 1 runs. AlphaFlag 0 makes each overlay
@@ -570,8 +570,8 @@ Namespace Reporting
                         Next
                         If worker.CancellationPending Then Exit Sub
                     End If
-                    plot.PlotData.N = pointCount
-                    plot.PlotData.LogScale(plot.PlotData.iX) = plot.Axis(2).Scale
+                    plot.PlotData.PointCount = pointCount
+                    plot.PlotData.LogScale(plot.PlotData.IndexX) = plot.Axis(2).Scale
                     ' The X range is fixed here. This comes after the ellipse has widened xMin and
                     ' xMax and before every other overlay. The later overlays sample X across
                     ' Axis(2).Ref.Minimum to Maximum, and they only widen yMin and yMax.
@@ -779,7 +779,7 @@ Namespace Reporting
                     plot.Axis(0).Ref.DataMax = yMax : plot.Axis(0).Ref.DataMin = yMin
                     plot.Axis(1).Ref.DataMax = yMax : plot.Axis(1).Ref.DataMin = yMin
                     AxisScaling.SetAxisLines(plot)
-                    plot.PlotData.LogScale(plot.PlotData.iY) = plot.Axis(0).Scale
+                    plot.PlotData.LogScale(plot.PlotData.IndexY) = plot.Axis(0).Scale
                     PlotFormFactory.ApplyAxisScale(plot.Axis(0), plot.Axis(1), yMin, yMax, False)
                     If worker.CancellationPending Then Exit Sub
 

@@ -503,10 +503,10 @@ Partial Module PlotTypes
     D.Legend.Left = D.Legend.Left + D.Legend.ShiftH
 
     'Calculate exact axis location when it doesn't cross the orthogonal axis at 0
-    D.Meta.AxisExactLoc(0) = ChartRenderer2.ResolveAxisOffset(D.Axis(0).CrossesAxis, D.Axis(0).ScaleOpposite, D.Axis(0).LogBaseIdOpposite, D.Meta.AxisLineLoc(0), D.Meta.AxisLineLoc(1), D.Meta.Intercept(D.Meta.iX), D.Meta.Slope(D.Meta.iX))
-    D.Meta.AxisExactLoc(1) = ChartRenderer2.ResolveAxisOffset(D.Axis(1).CrossesAxis, D.Axis(1).ScaleOpposite, D.Axis(1).LogBaseIdOpposite, D.Meta.AxisLineLoc(1), D.Meta.AxisLineLoc(0), D.Meta.Intercept(D.Meta.iX), D.Meta.Slope(D.Meta.iX))
-    D.Meta.AxisExactLoc(2) = ChartRenderer2.ResolveAxisOffset(D.Axis(2).CrossesAxis, D.Axis(2).ScaleOpposite, D.Axis(2).LogBaseIdOpposite, D.Meta.AxisLineLoc(2), D.Meta.AxisLineLoc(3), D.Meta.Intercept(D.Meta.iY), D.Meta.Slope(D.Meta.iY))
-    D.Meta.AxisExactLoc(3) = ChartRenderer2.ResolveAxisOffset(D.Axis(3).CrossesAxis, D.Axis(3).ScaleOpposite, D.Axis(3).LogBaseIdOpposite, D.Meta.AxisLineLoc(3), D.Meta.AxisLineLoc(2), D.Meta.Intercept(D.Meta.iY), D.Meta.Slope(D.Meta.iY))
+    D.Meta.AxisExactLoc(0) = ChartRenderer2.ResolveAxisOffset(D.Axis(0).CrossesAxis, D.Axis(0).ScaleOpposite, D.Axis(0).LogBaseIdOpposite, D.Meta.AxisLineLoc(0), D.Meta.AxisLineLoc(1), D.Meta.Intercept(D.Meta.XAxisIndex), D.Meta.Slope(D.Meta.XAxisIndex))
+    D.Meta.AxisExactLoc(1) = ChartRenderer2.ResolveAxisOffset(D.Axis(1).CrossesAxis, D.Axis(1).ScaleOpposite, D.Axis(1).LogBaseIdOpposite, D.Meta.AxisLineLoc(1), D.Meta.AxisLineLoc(0), D.Meta.Intercept(D.Meta.XAxisIndex), D.Meta.Slope(D.Meta.XAxisIndex))
+    D.Meta.AxisExactLoc(2) = ChartRenderer2.ResolveAxisOffset(D.Axis(2).CrossesAxis, D.Axis(2).ScaleOpposite, D.Axis(2).LogBaseIdOpposite, D.Meta.AxisLineLoc(2), D.Meta.AxisLineLoc(3), D.Meta.Intercept(D.Meta.YAxisIndex), D.Meta.Slope(D.Meta.YAxisIndex))
+    D.Meta.AxisExactLoc(3) = ChartRenderer2.ResolveAxisOffset(D.Axis(3).CrossesAxis, D.Axis(3).ScaleOpposite, D.Axis(3).LogBaseIdOpposite, D.Meta.AxisLineLoc(3), D.Meta.AxisLineLoc(2), D.Meta.Intercept(D.Meta.YAxisIndex), D.Meta.Slope(D.Meta.YAxisIndex))
   End Sub
 
 End Module

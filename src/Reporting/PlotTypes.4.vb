@@ -25,7 +25,7 @@ Namespace Reporting
 
             Dim NumGroups As Integer = PlotDef.PlotData.NumGroups
             '
-            Dim N As Integer = PlotDef.PlotData.N
+            Dim N As Integer = PlotDef.PlotData.PointCount
 
             '9/26/2007    These changes were to solve a divide by zero error
             If NumGroups < 1 Then NumGroups = 1
@@ -158,8 +158,8 @@ Namespace Reporting
                 ' smaller of the two, so petals stay within their own cell. Abs keeps the
                 ' half-height positive whatever the sign of the Y slope. CLng rounds before the
                 ' integer division.
-                dx = CInt(CLng((xmax - xmin) * PlotDef.Meta.Slope(PlotDef.Meta.iX) / PlotDef.SunFlower.NumXBins) \ 2)
-                dy = CInt(Math.Abs(CLng((ymax - ymin) * PlotDef.Meta.Slope(PlotDef.Meta.iY) / PlotDef.SunFlower.NumYBins) \ 2))
+                dx = CInt(CLng((xmax - xmin) * PlotDef.Meta.Slope(PlotDef.Meta.XAxisIndex) / PlotDef.SunFlower.NumXBins) \ 2)
+                dy = CInt(Math.Abs(CLng((ymax - ymin) * PlotDef.Meta.Slope(PlotDef.Meta.YAxisIndex) / PlotDef.SunFlower.NumYBins) \ 2))
                 If dx < dy Then
                     commonlength = dx
                 Else
@@ -175,13 +175,13 @@ Namespace Reporting
                     ' This is the centre of bin ix1 in data units; with xmin 0 and xstep 2, bin 3
                     ' is centred at 5.
                     xCenter = xmin + (ix1 - 0.5) * xstep
-                    ix = CInt(xCenter * PlotDef.Meta.Slope(PlotDef.Meta.iX) + PlotDef.Meta.Intercept(PlotDef.Meta.iX))
+                    ix = CInt(xCenter * PlotDef.Meta.Slope(PlotDef.Meta.XAxisIndex) + PlotDef.Meta.Intercept(PlotDef.Meta.XAxisIndex))
                     '------------------------------------------
                     ' FILL A COLUMN
                     '------------------------------------------
                     For iy1 = 1 To PlotDef.SunFlower.NumYBins
                         yCenter = ymin + (iy1 - 0.5) * ystep
-                        iy = CInt(yCenter * PlotDef.Meta.Slope(PlotDef.Meta.iY) + PlotDef.Meta.Intercept(PlotDef.Meta.iY))
+                        iy = CInt(yCenter * PlotDef.Meta.Slope(PlotDef.Meta.YAxisIndex) + PlotDef.Meta.Intercept(PlotDef.Meta.YAxisIndex))
                         ax = QQQ(ix1, iy1) / DivisionConstant
                         ' The petal count is the bin count divided by DivisionConstant, rounded
                         ' up. Any bin holding a point shows at least one petal, and empty bins

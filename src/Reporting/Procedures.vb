@@ -73,7 +73,7 @@ Partial Public Structure ContourPlotType
       K = K + 1
       LegendValueFormat.LoadFromText(TSA(K))
       K = K + 1
-      Meta.Parse(TSA(K))
+      Meta.Deserialize(TSA(K))
       ' Order holds NumOrder + 1 entries, 0 through NumOrder.
       ReDim Order(NumOrder)
       For I = 0 To NumOrder

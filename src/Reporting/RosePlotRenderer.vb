@@ -97,7 +97,7 @@ Dim h As Integer
 
 'Initialize the meta and the plot defaults
 RosePlotOut.Meta.InitializeAxes(RosePlotOut.PlotData.Orientation)
-RosePlotOut.PlotData.ResetDefaults()
+RosePlotOut.PlotData.AllocateArrays()
 
 ' The empty-name check runs before MFName is copied, so MFName gets whatever name MakeTempFileName
 ' leaves.
@@ -240,9 +240,9 @@ Using A2 As System.Drawing.Imaging.Metafile = PlotFormFactory.CreateMetafile(Ros
 
         ' The draw routines loop over TempXData from 1 to N, so N must equal the number of kept
         ' rows.
-        RosePlotOut.PlotData.N = numData
-        RosePlotOut.PlotData.LogScale(RosePlotOut.PlotData.iX) = RosePlotOut.Axis(2).Scale
-        RosePlotOut.PlotData.LogScale(RosePlotOut.PlotData.iY) = RosePlotOut.Axis(0).Scale
+        RosePlotOut.PlotData.PointCount = numData
+        RosePlotOut.PlotData.LogScale(RosePlotOut.PlotData.IndexX) = RosePlotOut.Axis(2).Scale
+        RosePlotOut.PlotData.LogScale(RosePlotOut.PlotData.IndexY) = RosePlotOut.Axis(0).Scale
 
         'Set the max/min values for the axes.
         PlotFormFactory.ApplyAxisScale(RosePlotOut.Axis(2), RosePlotOut.Axis(3), Xmin, xmax, False)
@@ -587,7 +587,7 @@ Dim Line1, Line2, Line3, Line4 As LineGroupsStructure
 
 'Set local values
 TotalNumGroups = PlotOut.PlotData.NumGroups
-TotalNumData = PlotOut.PlotData.N
+TotalNumData = PlotOut.PlotData.PointCount
 If TotalNumGroups < 1 Then TotalNumGroups = 1
 
 ReDim tg(TotalNumGroups)
@@ -1047,7 +1047,7 @@ Dim sngReturn As Single
 
 'Set local values
 TotalNumGroups = PlotOut.PlotData.NumGroups
-TotalNumData = PlotOut.PlotData.N
+TotalNumData = PlotOut.PlotData.PointCount
 If TotalNumGroups < 1 Then TotalNumGroups = 1
 
 ReDim tg(TotalNumGroups)
@@ -1288,7 +1288,7 @@ Dim i, j, k As Integer
 Dim Line1, Line2, Line3, Line4 As LineGroupsStructure
 
 TotalNumGroups = PlotOut.PlotData.NumGroups
-TotalNumData = PlotOut.PlotData.N
+TotalNumData = PlotOut.PlotData.PointCount
 If TotalNumGroups < 1 Then TotalNumGroups = 1
 
 ReDim tg(TotalNumGroups)
