@@ -28,19 +28,19 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 ' The list index is zero-based and the plot collections are one-based, so the
                 ' first row maps to element 1.
                 With _scatterPlot.Line(get_SelectedSeriesListBox().SelectedIndex + 1)
-                    .X1 = GetTextBoxD().Text
+                    .X12 = GetTextBoxD().Text
                 End With
             ElseIf tn = GetTextBoxB().Name Then
                 With _scatterPlot.Line(get_SelectedSeriesListBox().SelectedIndex + 1)
-                    .X2 = GetTextBoxB().Text
+                    .X22 = GetTextBoxB().Text
                 End With
             ElseIf tn = GetTextBoxC().Name Then
                 With _scatterPlot.Line(get_SelectedSeriesListBox().SelectedIndex + 1)
-                    .Y1 = GetTextBoxC().Text
+                    .Y12 = GetTextBoxC().Text
                 End With
             ElseIf tn = GetTextBoxA().Name Then
                 With _scatterPlot.Line(get_SelectedSeriesListBox().SelectedIndex + 1)
-                    .Y2 = GetTextBoxA().Text
+                    .Y22 = GetTextBoxA().Text
                 End With
             ElseIf tn = GetTextBoxE().Name Then
                 With _scatterPlot.Labs.Comments(get_ColorListBox().SelectedIndex + 1)

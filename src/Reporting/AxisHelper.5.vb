@@ -492,18 +492,18 @@ Partial Module AxisHelper
 
 				' All four coordinates must pass IsNumeric before they are unscaled. A line with
 				' any non-numeric end is skipped.
-				If IsNumeric(lines(index).Y1) Then
-					If IsNumeric(lines(index).Y2) Then
-						If IsNumeric(lines(index).X1) Then
-							If IsNumeric(lines(index).X2) Then
+				If IsNumeric(lines(index).Y12) Then
+					If IsNumeric(lines(index).Y22) Then
+						If IsNumeric(lines(index).X12) Then
+							If IsNumeric(lines(index).X22) Then
 
-								dataY1 = PlotFormFactory.UnscaleValue(lines(index).Y1, yAxis.Scale, yAxis.LogBaseId)
-								dataY2 = PlotFormFactory.UnscaleValue(lines(index).Y2, yAxis.Scale, yAxis.LogBaseId)
+								dataY1 = PlotFormFactory.UnscaleValue(lines(index).Y12, yAxis.Scale, yAxis.LogBaseId)
+								dataY2 = PlotFormFactory.UnscaleValue(lines(index).Y22, yAxis.Scale, yAxis.LogBaseId)
 								Dim dataX1 As Double
 								Dim dataX2 As Double
 
-								dataX1 = PlotFormFactory.UnscaleValue(lines(index).X1, xAxis.Scale, xAxis.LogBaseId)
-								dataX2 = PlotFormFactory.UnscaleValue(lines(index).X2, xAxis.Scale, xAxis.LogBaseId)
+								dataX1 = PlotFormFactory.UnscaleValue(lines(index).X12, xAxis.Scale, xAxis.LogBaseId)
+								dataX2 = PlotFormFactory.UnscaleValue(lines(index).X22, xAxis.Scale, xAxis.LogBaseId)
 
 								' A line is skipped when any unscaled coordinate is reported
 								' missing by AnyMissing.

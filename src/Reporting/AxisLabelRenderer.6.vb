@@ -96,27 +96,27 @@ Partial Module AxisLabelRenderer
 		For LineNum = 1 To NumLines
 			With LineIn(LineNum)
 				If .Active Then
-					If IsNumeric(.Y1) Then
-						If IsNumeric(.Y2) Then
-							If IsNumeric(.X1) Then
-								If IsNumeric(.X2) Then
+					If IsNumeric(.Y12) Then
+						If IsNumeric(.Y22) Then
+							If IsNumeric(.X12) Then
+								If IsNumeric(.X22) Then
 									Dim x11_, x21_, ProbVal1, ProbVal2 As Double
 									Dim y11_, y21_, Val1, Val2 As Integer
-									x11_ = PlotFormFactory.UnscaleValue((.Y1), AxParms.Scale, AxParms.LogBaseId)
-									x21_ = PlotFormFactory.UnscaleValue((.Y2), AxParms.Scale, AxParms.LogBaseId)
+									x11_ = PlotFormFactory.UnscaleValue((.Y12), AxParms.Scale, AxParms.LogBaseId)
+									x21_ = PlotFormFactory.UnscaleValue((.Y22), AxParms.Scale, AxParms.LogBaseId)
 									If Not (AnyMissing(x11_, x21_)) Then
 										y11_ = CInt(x11_ * MT.Slope(MT.YAxisIndex) + MT.Intercept(MT.YAxisIndex))
 										y21_ = CInt(x21_ * MT.Slope(MT.YAxisIndex) + MT.Intercept(MT.YAxisIndex))
 										' Text that does not parse becomes -1.7E+308. That fails
 										' the range test below, so the line is skipped.
-										ProbVal1 = SpecialFunctions.ParseValue(.X1, -1.7E+308)
+										ProbVal1 = SpecialFunctions.ParseValue(.X12, -1.7E+308)
 										' Percentiles must lie strictly between 0 and 100 before
 										' the quantile transform. For example, 50 is mapped but 0
 										' and 100 are rejected.
 										If ProbVal1 > 0 And ProbVal1 < 100 Then
 											ProbVal1 = ScaledQuantile(ProbParms.ProbDistribution, ProbVal1, ProbParms.ProbShape)
 											Val1 = CInt(PlotFormFactory.UnscaleValue((ProbVal1), ProbParms.Scale, ProbParms.LogBaseId) * MT.Slope(MT.XAxisIndex) + MT.Intercept(MT.XAxisIndex))
-											ProbVal2 = SpecialFunctions.ParseValue(.X2, -1.7E+308)
+											ProbVal2 = SpecialFunctions.ParseValue(.X22, -1.7E+308)
 											If ProbVal2 > 0 And ProbVal2 < 100 Then
 												ProbVal2 = ScaledQuantile(ProbParms.ProbDistribution, ProbVal2, ProbParms.ProbShape)
 												Val2 = CInt(PlotFormFactory.UnscaleValue((ProbVal2), ProbParms.Scale, ProbParms.LogBaseId) * MT.Slope(MT.XAxisIndex) + MT.Intercept(MT.XAxisIndex))

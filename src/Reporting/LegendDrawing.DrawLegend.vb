@@ -187,7 +187,7 @@ Partial Module LegendDrawing
 			' For example, with numLines 3, label 5 reads extraLines(2). An active line counts
 			' only if all four coordinates are numeric and its Active flag is set.
 			If labelIndex <= numLines Then
-				If IsNumeric(activeLines(labelIndex).X1) And IsNumeric(activeLines(labelIndex).X2) And IsNumeric(activeLines(labelIndex).Y1) And IsNumeric(activeLines(labelIndex).Y2) Then
+				If IsNumeric(activeLines(labelIndex).X12) And IsNumeric(activeLines(labelIndex).X22) And IsNumeric(activeLines(labelIndex).Y12) And IsNumeric(activeLines(labelIndex).Y22) Then
 					isActive = 1
 				End If
 

@@ -359,7 +359,7 @@ Partial Module LegendLayout
                     numericFlag = 0
                     With activeLines(index)
                         ' An active line counts only when all four coordinates are numeric.
-                        If IsNumeric(.X1) And IsNumeric(.X2) And IsNumeric(.Y1) And IsNumeric(.Y2) Then numericFlag = 1
+                        If IsNumeric(.X12) And IsNumeric(.X22) And IsNumeric(.Y12) And IsNumeric(.Y22) Then numericFlag = 1
                         lineActive = .Active * numericFlag
                     End With
                 Else
@@ -393,7 +393,7 @@ Partial Module LegendLayout
                 If index <= numActive Then
                     numericFlag = 0
                     With activeLines(index)
-                        If IsNumeric(.X1) And IsNumeric(.X2) And IsNumeric(.Y1) And IsNumeric(.Y2) Then numericFlag = 1
+                        If IsNumeric(.X12) And IsNumeric(.X22) And IsNumeric(.Y12) And IsNumeric(.Y22) Then numericFlag = 1
                         lineActive = .Active * numericFlag
                     End With
                 Else

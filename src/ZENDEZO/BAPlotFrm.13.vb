@@ -94,10 +94,10 @@ Partial Public NotInheritable Class BAPlotFrm
 				GetPanel33.Enabled = True
 			End If
 
-			GetTextBox4.Text = .X1
-			GetTextBox23.Text = .X2
-			GetTextBox3.Text = .Y1
-			GetTextBox13.Text = .Y2
+			GetTextBox4.Text = .X12
+			GetTextBox23.Text = .X22
+			GetTextBox3.Text = .Y12
+			GetTextBox13.Text = .Y22
 
 			Call PlotRenderer3.DrawLinePreview(0, GetSplitButton12, .Line)
 		End With

@@ -80,10 +80,10 @@ Partial Public NotInheritable Class BarChartFrm
                 .Active = 1
                 GetPanel15().Enabled = True
             End If
-            GetTextBox4().Text = .X1
-            GetTextBox2().Text = .X2
-            GetTextBox3().Text = .Y1
-            GetTextBox1().Text = .Y2
+            GetTextBox4().Text = .X12
+            GetTextBox2().Text = .X22
+            GetTextBox3().Text = .Y12
+            GetTextBox1().Text = .Y22
             Dim LineButton As SplitButton = GetSplitButton1()
             ' The preview is drawn into the button fetched here, and SetSplitButton13 then stores
             ' that button back.

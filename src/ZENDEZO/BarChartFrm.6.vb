@@ -332,10 +332,10 @@ Partial Public NotInheritable Class BarChartFrm
                         .Active = 1
                         ' The default line spans the full reference range of axis 2 horizontally
                         ' and axis 0 vertically. The limits are stored as text.
-                        .X1 = CStr(Chart.Axis(2).Ref.Minimum)
-                        .X2 = CStr(Chart.Axis(2).Ref.Maximum)
-                        .Y1 = CStr(Chart.Axis(0).Ref.Minimum)
-                        .Y2 = CStr(Chart.Axis(0).Ref.Maximum)
+                        .X12 = CStr(Chart.Axis(2).Ref.Minimum)
+                        .X22 = CStr(Chart.Axis(2).Ref.Maximum)
+                        .Y12 = CStr(Chart.Axis(0).Ref.Minimum)
+                        .Y22 = CStr(Chart.Axis(0).Ref.Maximum)
                         ' The new line takes a cloned copy of the previous last line's style.
                         .Line = CType(Chart.Line(Chart.NumLines - 1).Line.Clone(), LegendStructures.LineGroupsStructure)
                     End With

@@ -108,10 +108,10 @@ Namespace ZENDEZO
                     .Active = 1
                     Me.PanelSix.Enabled = True
                 End If
-                Me.TextBoxFour.Text = .X1
-                Me.TextBoxTwo.Text = .X2
-                Me.TextBoxThree.Text = .Y1
-                Me.TextBoxOne.Text = .Y2
+                Me.TextBoxFour.Text = .X12
+                Me.TextBoxTwo.Text = .X22
+                Me.TextBoxThree.Text = .Y12
+                Me.TextBoxOne.Text = .Y22
                 
                 I = 0
                 ' The model is updated first so that the preview, the legend labels and the

@@ -157,10 +157,10 @@ Partial Public NotInheritable Class CFPlotFrm
                 .Active = 1
                 ContentPanel.Enabled = True
             End If
-            RangeTextBox.Text = .X1
-            XAxisTextBox.Text = .X2
-            YAxisTextBox.Text = .Y1
-            TitleTextBox.Text = .Y2
+            RangeTextBox.Text = .X12
+            XAxisTextBox.Text = .X22
+            YAxisTextBox.Text = .Y12
+            TitleTextBox.Text = .Y22
             ' The line preview is drawn into ExportSplitButton so the button image follows the
             ' loaded line style.
             PlotRenderer3.DrawLinePreview(0, ExportSplitButton, .Line)

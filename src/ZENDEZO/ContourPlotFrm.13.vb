@@ -199,10 +199,10 @@ Partial Public NotInheritable Class ContourPlotFrm
                 .Active = 1
                 GetPanel43.Enabled = True
             End If
-            GetTextBox4.Text = .X1
-            GetTextBox22.Text = .X2
-            GetTextBox3.Text = .Y1
-            GetTextBox12.Text = .Y2
+            GetTextBox4.Text = .X12
+            GetTextBox22.Text = .X22
+            GetTextBox3.Text = .Y12
+            GetTextBox12.Text = .Y22
             ' The preview is redrawn so the button shows the selected line's style.
             PlotRenderer3.DrawLinePreview(0, GetSplitButton1, .Line)
         End With

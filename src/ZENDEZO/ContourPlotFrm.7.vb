@@ -439,10 +439,10 @@ Partial Class ContourPlotFrm
                 ' line.
                 With ContourPlot.Line(ContourPlot.NumLines)
                     .Active = 1
-                    .X1 = CStr(ContourPlot.Axis(2).Ref.Minimum)
-                    .X2 = CStr(ContourPlot.Axis(2).Ref.Maximum)
-                    .Y1 = CStr(ContourPlot.Axis(0).Ref.Minimum)
-                    .Y2 = CStr(ContourPlot.Axis(0).Ref.Maximum)
+                    .X12 = CStr(ContourPlot.Axis(2).Ref.Minimum)
+                    .X22 = CStr(ContourPlot.Axis(2).Ref.Maximum)
+                    .Y12 = CStr(ContourPlot.Axis(0).Ref.Minimum)
+                    .Y22 = CStr(ContourPlot.Axis(0).Ref.Maximum)
                     .Line = CType(ContourPlot.Line(ContourPlot.NumLines - 1).Line.Clone(), LegendStructures.LineGroupsStructure)
                 End With
                 ' Every VLab entry is copied into SortRows before VLab is re-dimensioned without

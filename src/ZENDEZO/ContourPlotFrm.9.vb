@@ -130,13 +130,13 @@ Partial Public Class ContourPlotFrm
 					Case GetTextBox4().Name 'Usual line from values (X1,Y1) to (X2,Y2), with NumLines
 						' SelectedIndex + 1 turns the zero-based list selection into the one-based
 						' Line index.
-						ContourPlot.Line(CheckedList04().SelectedIndex + 1).X1 = GetTextBox4().Text
+						ContourPlot.Line(CheckedList04().SelectedIndex + 1).X12 = GetTextBox4().Text
 					Case GetTextBox22().Name
-						ContourPlot.Line(CheckedList04().SelectedIndex + 1).X2 = GetTextBox22().Text
+						ContourPlot.Line(CheckedList04().SelectedIndex + 1).X22 = GetTextBox22().Text
 					Case GetTextBox3().Name
-						ContourPlot.Line(CheckedList04().SelectedIndex + 1).Y1 = GetTextBox3().Text
+						ContourPlot.Line(CheckedList04().SelectedIndex + 1).Y12 = GetTextBox3().Text
 					Case GetTextBox12().Name
-						ContourPlot.Line(CheckedList04().SelectedIndex + 1).Y2 = GetTextBox12().Text
+						ContourPlot.Line(CheckedList04().SelectedIndex + 1).Y22 = GetTextBox12().Text
 					Case GetTextBox5().Name
 						ContourPlot.Labs.Comments(CheckedList06().SelectedIndex + 1).Text = GetTextBox5().Text
 						' Keeps the list caption in step with the edited comment text.

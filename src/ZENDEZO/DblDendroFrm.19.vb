@@ -415,10 +415,10 @@ Partial Public NotInheritable Class DblDendroFrm
                 .Active = 1
                 GetLinePanel().Enabled = True
             End If
-            GetLineX1TextBox().Text = .X1
-            GetLineX2TextBox().Text = .X2
-            GetLineY1TextBox().Text = .Y1
-            GetLineY2TextBox().Text = .Y2
+            GetLineX1TextBox().Text = .X12
+            GetLineX2TextBox().Text = .X22
+            GetLineY1TextBox().Text = .Y12
+            GetLineY2TextBox().Text = .Y22
             ' The preview is drawn on a local reference and then handed back through
             ' SetLineSplitButton.
             Dim lineButton As SplitButton = GetLineSplitButton()

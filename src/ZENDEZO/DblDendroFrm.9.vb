@@ -601,10 +601,10 @@ Partial Public NotInheritable Class DblDendroFrm
                         ' The new line spans the full axis 2 reference range in X and the axis 0
                         ' reference range in Y. The bounds are stored as text, and CStr formats
                         ' numbers with the current culture.
-                        .X1 = CStr(_dendroStructure.Axis(2).Ref.Minimum)
-                        .X2 = CStr(_dendroStructure.Axis(2).Ref.Maximum)
-                        .Y1 = CStr(_dendroStructure.Axis(0).Ref.Minimum)
-                        .Y2 = CStr(_dendroStructure.Axis(0).Ref.Maximum)
+                        .X12 = CStr(_dendroStructure.Axis(2).Ref.Minimum)
+                        .X22 = CStr(_dendroStructure.Axis(2).Ref.Maximum)
+                        .Y12 = CStr(_dendroStructure.Axis(0).Ref.Minimum)
+                        .Y22 = CStr(_dendroStructure.Axis(0).Ref.Maximum)
                         .Line = CType(_dendroStructure.Line(_dendroStructure.NumLines - 1).Line.Clone, LegendStructures.LineGroupsStructure)
                     End With
                     ' On entry Legend.NumVLab must equal the old NumLines plus NumExtraLines. VLab

@@ -33,22 +33,22 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                 ' List SelectedIndex is zero-based and the plot collections are read one-based, so
                 ' 0 in the list is Line(1).
                 With Plot.Line(GetCheckedListBox05().SelectedIndex + 1)
-                    .X1 = CType(GetTextBox4(), TextBox).Text
+                    .X12 = CType(GetTextBox4(), TextBox).Text
                 End With
 
             Case CType(GetTextBox2(), Control).Name
                 With Plot.Line(GetCheckedListBox05().SelectedIndex + 1)
-                    .X2 = CType(GetTextBox2(), TextBox).Text
+                    .X22 = CType(GetTextBox2(), TextBox).Text
                 End With
 
             Case CType(GetTextBox3(), Control).Name
                 With Plot.Line(GetCheckedListBox05().SelectedIndex + 1)
-                    .Y1 = CType(GetTextBox3(), TextBox).Text
+                    .Y12 = CType(GetTextBox3(), TextBox).Text
                 End With
 
             Case CType(GetTextBox1(), Control).Name
                 With Plot.Line(GetCheckedListBox05().SelectedIndex + 1)
-                    .Y2 = CType(GetTextBox1(), TextBox).Text
+                    .Y22 = CType(GetTextBox1(), TextBox).Text
                 End With
 
             Case CType(GetTextBox5(), Control).Name  '''''text

@@ -89,10 +89,10 @@ Partial Public Class DemingRegPlotFrm
          GetPanel8().Enabled = True
       End If
       With Plot.Line(Lineno)
-         GetTextBox4().Text = .X1
-         GetTextBox2().Text = .X2
-         GetTextBox3().Text = .Y1
-         GetTextBox1().Text = .Y2
+         GetTextBox4().Text = .X12
+         GetTextBox2().Text = .X22
+         GetTextBox3().Text = .Y12
+         GetTextBox1().Text = .Y22
          Dim LineButton As RenlevoControls.SplitButton = GetSplitButton12()
          PlotRenderer3.DrawLinePreview(0, LineButton, .Line)
          SetSplitButton13(LineButton)

@@ -381,10 +381,10 @@ Partial Public NotInheritable Class DendroFrm
                 GetPanelG().Enabled = True
             End If
 
-            GetTextBoxD().Text = .X1
-            GetTextBoxB().Text = .X2
-            GetTextBoxC().Text = .Y1
-            GetTextBoxA().Text = .Y2
+            GetTextBoxD().Text = .X12
+            GetTextBoxB().Text = .X22
+            GetTextBoxC().Text = .Y12
+            GetTextBoxA().Text = .Y22
 
             ' The preview is drawn on the button returned by the getter, and that button is then
             ' passed back through SetSplitButtonA.

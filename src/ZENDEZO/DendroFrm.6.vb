@@ -287,10 +287,10 @@ Namespace ZENDEZO
                         ReDim Preserve _dendro.Line(_dendro.NumLines)
                         With _dendro.Line(_dendro.NumLines)
                             .Active = 1
-                            .X1 = _dendro.Axis(2).Ref.Minimum
-                            .X2 = _dendro.Axis(2).Ref.Maximum
-                            .Y1 = _dendro.Axis(0).Ref.Minimum
-                            .Y2 = _dendro.Axis(0).Ref.Maximum
+                            .X12 = _dendro.Axis(2).Ref.Minimum
+                            .X22 = _dendro.Axis(2).Ref.Maximum
+                            .Y12 = _dendro.Axis(0).Ref.Minimum
+                            .Y22 = _dendro.Axis(0).Ref.Maximum
                             .Line = CType(_dendro.Line(_dendro.NumLines - 1).Line.Clone, LegendStructures.LineGroupsStructure)
                         End With
                         ' VLab is rebuilt below with a plain ReDim, which clears it, so every

@@ -28,13 +28,13 @@ Partial Public NotInheritable Class DendroFrm
         If S = GetTextBoxD().Name Then
             ' List indexes start at 0 and the chart arrays start at 1, so list position 0 maps to
             ' Line(1).
-            _dendro.Line(CheckedListFourth().SelectedIndex + 1).X1 = GetTextBoxD().Text
+            _dendro.Line(CheckedListFourth().SelectedIndex + 1).X12 = GetTextBoxD().Text
         ElseIf S = GetTextBoxB().Name Then
-            _dendro.Line(CheckedListFourth().SelectedIndex + 1).X2 = GetTextBoxB().Text
+            _dendro.Line(CheckedListFourth().SelectedIndex + 1).X22 = GetTextBoxB().Text
         ElseIf S = GetTextBoxC().Name Then
-            _dendro.Line(CheckedListFourth().SelectedIndex + 1).Y1 = GetTextBoxC().Text
+            _dendro.Line(CheckedListFourth().SelectedIndex + 1).Y12 = GetTextBoxC().Text
         ElseIf S = GetTextBoxA().Name Then
-            _dendro.Line(CheckedListFourth().SelectedIndex + 1).Y2 = GetTextBoxA().Text
+            _dendro.Line(CheckedListFourth().SelectedIndex + 1).Y22 = GetTextBoxA().Text
         ElseIf S = GetTextBox1().Name Then
             _dendro.Labs.Comments(CheckedListSixth().SelectedIndex + 1).Text = GetTextBox1().Text
             ' Keeps the list entry matching the edited comment text.

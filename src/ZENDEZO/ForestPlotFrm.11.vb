@@ -521,10 +521,10 @@ Partial Class ForestPlotFrm
                         .Active = 1
                         ' The new line spans the whole reference range: X from Axis(2) and Y from
                         ' Axis(0), stored as strings.
-                        .X1 = CStr(PlotStructure.Axis(2).Ref.Minimum)
-                        .X2 = CStr(PlotStructure.Axis(2).Ref.Maximum)
-                        .Y1 = CStr(PlotStructure.Axis(0).Ref.Minimum)
-                        .Y2 = CStr(PlotStructure.Axis(0).Ref.Maximum)
+                        .X12 = CStr(PlotStructure.Axis(2).Ref.Minimum)
+                        .X22 = CStr(PlotStructure.Axis(2).Ref.Maximum)
+                        .Y12 = CStr(PlotStructure.Axis(0).Ref.Minimum)
+                        .Y22 = CStr(PlotStructure.Axis(0).Ref.Maximum)
                         .Line = CType(PlotStructure.Line(PlotStructure.NumLines - 1).Line.Clone, LegendStructures.LineGroupsStructure)
                     End With
                     ' VLab holds the common entry at 0, the line labels at 1..NumLines and the

@@ -115,19 +115,19 @@ Partial Public NotInheritable Class ForestPlotFrm
                         ' With no line selected, SelectedIndex is -1 and the index becomes
                         ' Line(0).
                         With PlotStructure.Line(GetCheckedListBox20().SelectedIndex + 1)
-                            .X1 = GetForestTextBox4().Text
+                            .X12 = GetForestTextBox4().Text
                         End With
                     Case GetForestTextBox2().Name
                         With PlotStructure.Line(GetCheckedListBox20().SelectedIndex + 1)
-                            .X2 = GetForestTextBox2().Text
+                            .X22 = GetForestTextBox2().Text
                         End With
                     Case GetForestTextBox3().Name
                         With PlotStructure.Line(GetCheckedListBox20().SelectedIndex + 1)
-                            .Y1 = GetForestTextBox3().Text
+                            .Y12 = GetForestTextBox3().Text
                         End With
                     Case GetForestTextBox1().Name
                         With PlotStructure.Line(GetCheckedListBox20().SelectedIndex + 1)
-                            .Y2 = GetForestTextBox1().Text
+                            .Y22 = GetForestTextBox1().Text
                         End With
                     Case GetTextBox01().Name
                         With PlotStructure.Labs.Comments(GetCheckedListBox22().SelectedIndex + 1)

@@ -95,10 +95,10 @@ Partial Public NotInheritable Class ForestPlotFrm
                 GetForestPanelSeven().Enabled = True
             End If
 
-            GetForestTextBox4().Text = .X1
-            GetForestTextBox2().Text = .X2
-            GetForestTextBox3().Text = .Y1
-            GetForestTextBox1().Text = .Y2
+            GetForestTextBox4().Text = .X12
+            GetForestTextBox2().Text = .X22
+            GetForestTextBox3().Text = .Y12
+            GetForestTextBox1().Text = .Y22
 
             Dim Num1 As Integer = 0
             Dim LineButton As SplitButton = GetForestSplitButton()

@@ -192,10 +192,10 @@ Partial Class HistogramFrm
                 PanelNC5.Enabled = True
             End If
 
-            TextBoxNC4.Text = .X1
-            TextBoxNC3.Text = .X2
-            TextBoxNC2.Text = .Y1
-            TextBoxNC1.Text = .Y2
+            TextBoxNC4.Text = .X12
+            TextBoxNC3.Text = .X22
+            TextBoxNC2.Text = .Y12
+            TextBoxNC1.Text = .Y22
 
 
             Reporting.PlotRenderer3.DrawLinePreview(0, SplitButton13, .Line)

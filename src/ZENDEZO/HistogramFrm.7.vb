@@ -290,10 +290,10 @@ Partial Public Class HistogramFrm
 					.Active = 1
 					' A new line spans the current reference range of axis 2 horizontally and axis
 					' 0 vertically. The ranges are stored as strings.
-					.X1 = CStr(_histogram.Axis(2).Ref.Minimum)
-					.X2 = CStr(_histogram.Axis(2).Ref.Maximum)
-					.Y1 = CStr(_histogram.Axis(0).Ref.Minimum)
-					.Y2 = CStr(_histogram.Axis(0).Ref.Maximum)
+					.X12 = CStr(_histogram.Axis(2).Ref.Minimum)
+					.X22 = CStr(_histogram.Axis(2).Ref.Maximum)
+					.Y12 = CStr(_histogram.Axis(0).Ref.Minimum)
+					.Y22 = CStr(_histogram.Axis(0).Ref.Maximum)
 					' The new line takes its style from the previous last line. That means a line
 					' must already exist at NumLines - 1.
 					.Line = CType(_histogram.Line(_histogram.NumLines - 1).Line.Clone(), Reporting.LegendStructures.LineGroupsStructure)

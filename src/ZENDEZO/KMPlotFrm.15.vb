@@ -168,10 +168,10 @@ Partial Public NotInheritable Class KMPlotFrm
                 .Active = 1
                 GetPanelSlot56().Enabled = True
             End If
-            GetTextBoxSlot70().Text = .X1
-            GetTextBoxSlot62().Text = .X2
-            GetTextBoxSlot66().Text = .Y1
-            GetTextBoxSlot58().Text = .Y2
+            GetTextBoxSlot70().Text = .X12
+            GetTextBoxSlot62().Text = .X22
+            GetTextBoxSlot66().Text = .Y12
+            GetTextBoxSlot58().Text = .Y22
             ' The button is fetched, redrawn with the line style, then stored back through the
             ' setter.
             LineSplit = GetSplitButtonSlot72()

@@ -81,10 +81,10 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 .Active = 1
                 GetPanel43().Enabled = True
             End If
-            GetTextBox11().Text = .X1
-            GetTextBox7().Text = .X2
-            GetTextBox9().Text = .Y1
-            GetTextBox5().Text = .Y2
+            GetTextBox11().Text = .X12
+            GetTextBox7().Text = .X22
+            GetTextBox9().Text = .Y12
+            GetTextBox5().Text = .Y22
             Dim lineButton As SplitButton = GetSplitButton12()
             ' The button is fetched, redrawn with the line style preview, and stored back,
             ' matching the Get/Set pattern used for other controls.

@@ -302,10 +302,10 @@ Partial Public NotInheritable Class MosaicPlotFrm
 					ReDim Preserve MosaicPlot.Line(MosaicPlot.NumLines)
 					With MosaicPlot.Line(MosaicPlot.NumLines)
 						.Active = 1
-						.X1 = MosaicPlot.Axis(2).Ref.Minimum
-						.X2 = MosaicPlot.Axis(2).Ref.Maximum
-						.Y1 = MosaicPlot.Axis(0).Ref.Minimum
-						.Y2 = MosaicPlot.Axis(0).Ref.Maximum
+						.X12 = MosaicPlot.Axis(2).Ref.Minimum
+						.X22 = MosaicPlot.Axis(2).Ref.Maximum
+						.Y12 = MosaicPlot.Axis(0).Ref.Minimum
+						.Y22 = MosaicPlot.Axis(0).Ref.Maximum
 						' The style is cloned, not assigned, so the new line does not share its
 						' style object with the line it was copied from.
 						.Line = CType(MosaicPlot.Line(MosaicPlot.NumLines - 1).Line.Clone(), LegendStructures.LineGroupsStructure)

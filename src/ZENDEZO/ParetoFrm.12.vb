@@ -97,10 +97,10 @@ Partial Public NotInheritable Class ParetoFrm
             GetPanel4().Enabled = True
         End If
 
-        GetTextBox4().Text = _barChart.Line(J).X1
-        GetTextBox22().Text = _barChart.Line(J).X2
-        GetTextBox3().Text = _barChart.Line(J).Y1
-        GetTextBox12().Text = _barChart.Line(J).Y2
+        GetTextBox4().Text = _barChart.Line(J).X12
+        GetTextBox22().Text = _barChart.Line(J).X22
+        GetTextBox3().Text = _barChart.Line(J).Y12
+        GetTextBox12().Text = _barChart.Line(J).Y22
 
         LineButton = GetSplitButton12()
         ' The preview is drawn onto the button fetched above and then stored back through its

@@ -235,10 +235,10 @@ Partial Public NotInheritable Class ParetoFrm
                 _barChart.Line(_barChart.NumLines).Active = 1
                 ' The new line spans the full reference range: horizontally over axis 2,
                 ' vertically over axis 0.
-                _barChart.Line(_barChart.NumLines).X1 = _barChart.Axis(2).Ref.Minimum
-                _barChart.Line(_barChart.NumLines).X2 = _barChart.Axis(2).Ref.Maximum
-                _barChart.Line(_barChart.NumLines).Y1 = _barChart.Axis(0).Ref.Minimum
-                _barChart.Line(_barChart.NumLines).Y2 = _barChart.Axis(0).Ref.Maximum
+                _barChart.Line(_barChart.NumLines).X12 = _barChart.Axis(2).Ref.Minimum
+                _barChart.Line(_barChart.NumLines).X22 = _barChart.Axis(2).Ref.Maximum
+                _barChart.Line(_barChart.NumLines).Y12 = _barChart.Axis(0).Ref.Minimum
+                _barChart.Line(_barChart.NumLines).Y22 = _barChart.Axis(0).Ref.Maximum
                 ' The new line starts with the style of the line that was last before it. Entry
                 ' NumLines - 1 always exists here, since entry 0 is kept.
                 _barChart.Line(_barChart.NumLines).Line = _barChart.Line(_barChart.NumLines - 1).Line.Clone

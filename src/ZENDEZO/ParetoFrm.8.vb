@@ -35,13 +35,13 @@ Partial Public NotInheritable Class ParetoFrm
 			Case GetTextBox4().Name
 				' Chart collections start at 1, so list position 0 maps to item 1. Entry 0 is set
 				' only through the shared boxes further down.
-				_barChart.Line(ParetoCheckedList04.SelectedIndex + 1).X1 = GetTextBox4().Text
+				_barChart.Line(ParetoCheckedList04.SelectedIndex + 1).X12 = GetTextBox4().Text
 			Case GetTextBox22().Name
-				_barChart.Line(ParetoCheckedList04.SelectedIndex + 1).X2 = GetTextBox22().Text
+				_barChart.Line(ParetoCheckedList04.SelectedIndex + 1).X22 = GetTextBox22().Text
 			Case GetTextBox3().Name
-				_barChart.Line(ParetoCheckedList04.SelectedIndex + 1).Y1 = GetTextBox3().Text
+				_barChart.Line(ParetoCheckedList04.SelectedIndex + 1).Y12 = GetTextBox3().Text
 			Case GetTextBox12().Name
-				_barChart.Line(ParetoCheckedList04.SelectedIndex + 1).Y2 = GetTextBox12().Text
+				_barChart.Line(ParetoCheckedList04.SelectedIndex + 1).Y22 = GetTextBox12().Text
 
 			Case GetTextBox5().Name
 				_barChart.Labs.Comments(ParetoCheckedList06.SelectedIndex + 1).Text = GetTextBox5().Text

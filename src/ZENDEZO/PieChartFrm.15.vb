@@ -232,10 +232,10 @@ Partial Public NotInheritable Class PieChartFrm
                 PanelEighth.Enabled = True
             End If
 
-            TextBoxFourth.Text = .X1
-            TextBoxSecond.Text = .X2
-            TextBoxThird.Text = .Y1
-            TextBoxFirst.Text = .Y2
+            TextBoxFourth.Text = .X12
+            TextBoxSecond.Text = .X22
+            TextBoxThird.Text = .Y12
+            TextBoxFirst.Text = .Y22
 
             Reporting.PlotRenderer3.DrawLinePreview(0, SplitButtonMain, .Line)
 

@@ -340,10 +340,10 @@ Namespace ZENDEZO
                             .Active = 1
                             ' A new line spans the reference range of axis 2 for X and of axis 0
                             ' for Y, and copies its line style from the previous last line.
-                            .X1 = CStr(_pieChart.Axis(2).Ref.Minimum)
-                            .X2 = CStr(_pieChart.Axis(2).Ref.Maximum)
-                            .Y1 = CStr(_pieChart.Axis(0).Ref.Minimum)
-                            .Y2 = CStr(_pieChart.Axis(0).Ref.Maximum)
+                            .X12 = CStr(_pieChart.Axis(2).Ref.Minimum)
+                            .X22 = CStr(_pieChart.Axis(2).Ref.Maximum)
+                            .Y12 = CStr(_pieChart.Axis(0).Ref.Minimum)
+                            .Y22 = CStr(_pieChart.Axis(0).Ref.Maximum)
                             .Line = CType(_pieChart.Line(_pieChart.NumLines - 1).Line.Clone(), LegendStructures.LineGroupsStructure)
                         End With
                         ' VLab holds the line labels first and the extra-line labels after them,

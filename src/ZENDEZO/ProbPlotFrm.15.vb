@@ -237,10 +237,10 @@ Partial Public NotInheritable Class ProbPlotFrm
                 GetPanel042().Enabled = True
             End If
 
-            GetTextBox04().Text = .X1
-            GetTextBox02().Text = .X2
-            GetTextBox03().Text = .Y1
-            GetTextBox01().Text = .Y2
+            GetTextBox04().Text = .X12
+            GetTextBox02().Text = .X22
+            GetTextBox03().Text = .Y12
+            GetTextBox01().Text = .Y22
             Dim lineButton As SplitButton = GetSplitButton012()
             PlotRenderer3.DrawLinePreview(0, lineButton, .Line)
             SetSplitButton013(lineButton)

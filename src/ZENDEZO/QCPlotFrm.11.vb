@@ -26,19 +26,19 @@ Partial Public NotInheritable Class QCPlotFrm
                         ' to Line(1).
                         With Plot.Line(GetCheckedListThree().SelectedIndex + 1)
                             ' Text is assigned by implicit conversion under Option Strict Off.
-                            .X1 = GetTextBox42().Text
+                            .X12 = GetTextBox42().Text
                         End With
                     Case GetTextBox22().Name
                         With Plot.Line(GetCheckedListThree().SelectedIndex + 1)
-                            .X2 = GetTextBox22().Text
+                            .X22 = GetTextBox22().Text
                         End With
                     Case GetTextBox3().Name
                         With Plot.Line(GetCheckedListThree().SelectedIndex + 1)
-                            .Y1 = GetTextBox3().Text
+                            .Y12 = GetTextBox3().Text
                         End With
                     Case GetTextBox1().Name
                         With Plot.Line(GetCheckedListThree().SelectedIndex + 1)
-                            .Y2 = GetTextBox1().Text
+                            .Y22 = GetTextBox1().Text
                         End With
                     Case GetTextBox5().Name
                         With Plot.Labs.Comments(GetCheckedListFive().SelectedIndex + 1)

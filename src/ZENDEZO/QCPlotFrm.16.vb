@@ -103,10 +103,10 @@ Partial Public NotInheritable Class QCPlotFrm
             End If
 
             'put information of active vertical line in structure to the essential boxes
-            GetTextBox42().Text = .X1
-            GetTextBox22().Text = .X2
-            GetTextBox3().Text = .Y1
-            GetTextBox1().Text = .Y2
+            GetTextBox42().Text = .X12
+            GetTextBox22().Text = .X22
+            GetTextBox3().Text = .Y12
+            GetTextBox1().Text = .Y22
             LineButton = GetSplitButton15()
             ' The preview of .Line is drawn onto the button, which is then stored back through
             ' SetSplitButton15.

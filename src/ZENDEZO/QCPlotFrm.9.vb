@@ -298,8 +298,8 @@ Partial Public NotInheritable Class QCPlotFrm
                         .Active = 1
                         ' A new reference line starts spanning the full reference range, with X
                         ' from axis 2 and Y from axis 0.
-                        .X1 = Plot.Axis(2).Ref.Minimum : .X2 = Plot.Axis(2).Ref.Maximum
-                        .Y1 = Plot.Axis(0).Ref.Minimum : .Y2 = Plot.Axis(0).Ref.Maximum
+                        .X12 = Plot.Axis(2).Ref.Minimum : .X22 = Plot.Axis(2).Ref.Maximum
+                        .Y12 = Plot.Axis(0).Ref.Minimum : .Y22 = Plot.Axis(0).Ref.Maximum
                         ' The new line copies the style of the previous line. Clone gives it its
                         ' own copy, so later style edits do not affect the line it was copied
                         ' from.

@@ -355,10 +355,10 @@ Partial Public Class RosePlotFrm
             GetEighthPanel().Enabled = True
         End If
 
-        GetFourthTextBox().Text = _rosePlot.Line(ind).X1
-        GetSecondTextBox().Text = _rosePlot.Line(ind).X2
-        GetThirdTextBox().Text = _rosePlot.Line(ind).Y1
-        GetFirstTextBox().Text = _rosePlot.Line(ind).Y2
+        GetFourthTextBox().Text = _rosePlot.Line(ind).X12
+        GetSecondTextBox().Text = _rosePlot.Line(ind).X22
+        GetThirdTextBox().Text = _rosePlot.Line(ind).Y12
+        GetFirstTextBox().Text = _rosePlot.Line(ind).Y22
 
         ' The preview is drawn on the button returned by the getter and then passed back through
         ' SetSplitButton.

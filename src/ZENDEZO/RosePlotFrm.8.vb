@@ -159,10 +159,10 @@ Namespace ZENDEZO
             .Active = 1
             ' The new line spans axis 2 from minimum to maximum and axis 0 from minimum to
             ' maximum, stored as strings. Its line format is taken from the line before it.
-            .X1 = CStr(_rosePlot.Axis(2).Ref.Minimum)
-            .X2 = CStr(_rosePlot.Axis(2).Ref.Maximum)
-            .Y1 = CStr(_rosePlot.Axis(0).Ref.Minimum)
-            .Y2 = CStr(_rosePlot.Axis(0).Ref.Maximum)
+            .X12 = CStr(_rosePlot.Axis(2).Ref.Minimum)
+            .X22 = CStr(_rosePlot.Axis(2).Ref.Maximum)
+            .Y12 = CStr(_rosePlot.Axis(0).Ref.Minimum)
+            .Y22 = CStr(_rosePlot.Axis(0).Ref.Maximum)
             .Line = CType(_rosePlot.Line(_rosePlot.NumLines - 1).Line.Clone, LegendStructures.LineGroupsStructure)
           End With
           ' VLab holds the regular lines first, then NumExtraLines extra entries. The new line's

@@ -142,10 +142,10 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
         ' In a single-line If, every colon-separated statement belongs to its branch, so the flag
         ' and the panel state change together.
         If Check = False Then LS(Index + 1).Active = 0 : Panel2.Enabled = False Else LS(Index + 1).Active = 1 : Panel2.Enabled = True
-        TextBox4.Text = LS(Index + 1).X1
-        TextBox2.Text = LS(Index + 1).X2
-        TextBox3.Text = LS(Index + 1).Y1
-        TextBox1.Text = LS(Index + 1).Y2
+        TextBox4.Text = LS(Index + 1).X12
+        TextBox2.Text = LS(Index + 1).X22
+        TextBox3.Text = LS(Index + 1).Y12
+        TextBox1.Text = LS(Index + 1).Y22
         ' The list index is 0-based and the Line array is 1-based, hence Index + 1 throughout.
         PlotRenderer3.DrawLinePreview(0, SplitButton1, LS(Index + 1).Line)
     End Sub

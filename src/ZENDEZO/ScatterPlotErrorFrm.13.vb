@@ -144,10 +144,10 @@ Partial Public Class ScatterPlotErrorFrm
                 .Active = 1
                 Panel3.Enabled = True
             End If
-            TextBox4.Text = .X1
-            TextBox2.Text = .X2
-            TextBox3.Text = .Y1
-            TextBox1.Text = .Y2
+            TextBox4.Text = .X12
+            TextBox2.Text = .X22
+            TextBox3.Text = .Y12
+            TextBox1.Text = .Y22
             PlotRenderer3.DrawLinePreview(0, SplitButton1, .Line)
         End With
     End Sub

@@ -83,10 +83,10 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 .Active = 1
                 PanelC.Enabled = True
             End If
-            TextBoxD.Text = .X1
-            TextBoxB.Text = .X2
-            TextBoxC.Text = .Y1
-            TextBoxA.Text = .Y2
+            TextBoxD.Text = .X12
+            TextBoxB.Text = .X22
+            TextBoxC.Text = .Y12
+            TextBoxA.Text = .Y22
             ' The preview is drawn from the selected line's own style.
             PlotRenderer3.DrawLinePreview(0, SplitA, .Line)
         End With

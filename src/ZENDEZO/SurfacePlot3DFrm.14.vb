@@ -358,10 +358,10 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 
             ' The fields are reloaded whether or not the line is active, so they always show the
             ' stored end values of the selected line.
-            Me.txtLineValueX1.Text = .Line(Boff).X1
-            Me.txtLineValueX2.Text = .Line(Boff).X2
-            Me.txtLineValueY1.Text = .Line(Boff).Y1
-            Me.txtLineValueY2.Text = .Line(Boff).Y2
+            Me.txtLineValueX1.Text = .Line(Boff).X12
+            Me.txtLineValueX2.Text = .Line(Boff).X22
+            Me.txtLineValueY1.Text = .Line(Boff).Y12
+            Me.txtLineValueY2.Text = .Line(Boff).Y22
 
         End With
 

@@ -263,10 +263,10 @@ Partial Public Class SurfacePlot3DFrm
                .Active = 1
                ' The line runs from the Axis(3)/Axis(0) minimum corner to the maximum corner. CStr
                ' formats the bounds with the current culture.
-               .X1 = CStr(SurfacePlot.Axis(3).Ref.Minimum)
-               .X2 = CStr(SurfacePlot.Axis(3).Ref.Maximum)
-               .Y1 = CStr(SurfacePlot.Axis(0).Ref.Minimum)
-               .Y2 = CStr(SurfacePlot.Axis(0).Ref.Maximum)
+               .X12 = CStr(SurfacePlot.Axis(3).Ref.Minimum)
+               .X22 = CStr(SurfacePlot.Axis(3).Ref.Maximum)
+               .Y12 = CStr(SurfacePlot.Axis(0).Ref.Minimum)
+               .Y22 = CStr(SurfacePlot.Axis(0).Ref.Maximum)
                ' The style comes from the line just before it, Line(NumLines - 1).
                .Line = CType(SurfacePlot.Line(SurfacePlot.NumLines - 1).Line.Clone(), LineGroupsStructure)
             End With

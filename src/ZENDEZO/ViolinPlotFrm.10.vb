@@ -30,19 +30,19 @@ Partial Public NotInheritable Class ViolinPlotFrm
                     ' List positions are zero-based and the plot's collections start at 1, so
                     ' SelectedIndex 0 selects Line(1).
                     With Me._violinPlot.Line(GetCheckedList02().SelectedIndex + 1)
-                        .X1 = CType(GetUnitTextBox(), TextBox).Text
+                        .X12 = CType(GetUnitTextBox(), TextBox).Text
                     End With
                 ElseIf Nm = CType(GetLabelTextBox(), Control).Name Then
                     With Me._violinPlot.Line(GetCheckedList02().SelectedIndex + 1)
-                        .X2 = CType(GetLabelTextBox(), TextBox).Text
+                        .X22 = CType(GetLabelTextBox(), TextBox).Text
                     End With
                 ElseIf Nm = CType(GetValueTextBox(), Control).Name Then
                     With Me._violinPlot.Line(GetCheckedList02().SelectedIndex + 1)
-                        .Y1 = CType(GetValueTextBox(), TextBox).Text
+                        .Y12 = CType(GetValueTextBox(), TextBox).Text
                     End With
                 ElseIf Nm = CType(GetTitleTextBox(), Control).Name Then
                     With Me._violinPlot.Line(GetCheckedList02().SelectedIndex + 1)
-                        .Y2 = CType(GetTitleTextBox(), TextBox).Text
+                        .Y22 = CType(GetTitleTextBox(), TextBox).Text
                     End With
                 ElseIf Nm = CType(GetTextBox22(), Control).Name Then
                     With Me._violinPlot.Labs.Comments(GetCheckedList04().SelectedIndex + 1)

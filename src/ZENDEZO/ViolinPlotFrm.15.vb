@@ -95,10 +95,10 @@ Partial Public NotInheritable Class ViolinPlotFrm
 			MyLine(Item).Active = 1
 			ToolbarPanel.Enabled = True
 		End If
-		Me.UnitTextBox.Text = MyLine(Item).X1
-		Me.LabelTextBox1.Text = MyLine(Item).X2
-		Me.ValueTextBox.Text = MyLine(Item).Y1
-		Me.TitleTextBox1.Text = MyLine(Item).Y2
+		Me.UnitTextBox.Text = MyLine(Item).X12
+		Me.LabelTextBox1.Text = MyLine(Item).X22
+		Me.ValueTextBox.Text = MyLine(Item).Y12
+		Me.TitleTextBox1.Text = MyLine(Item).Y22
 
 		Dim LItem As Integer = 0
 		PlotRenderer3.DrawLinePreview(LItem, Me.LineButton, MyLine(Item).Line)
