@@ -89,7 +89,7 @@ Partial Friend NotInheritable Class FitReportWriter2
 						GoTo ShowMsg
 					End If
 
-					_errorText = ListSamples.ReplaceWithMode(0, Fit2Mdls(I).FuncSym0(Fit2Mdls(I).FPT.YTransNo), StringTable.GetString(295249), StringTable.GetString(955617))
+					_errorText = ListSamples.ReplaceWithMode(0, Fit2Mdls(I).FuncSym0(Fit2Mdls(I).FPT.YTransNo), StringTable.ReadString(295249), StringTable.ReadString(955617))
 
 					SetPlotTitles(Fit2Mdls(I))
 					ApplyParameterBounds(Fit2Mdls(I))
@@ -227,7 +227,7 @@ Partial Friend NotInheritable Class FitReportWriter2
 					GoTo ShowMsg
 				End If
 
-				_errorText = ListSamples.ReplaceWithMode(0, Fit2Mdls(NumOK).FuncSym0(Fit2Mdls(NumOK).FPT.YTransNo), StringTable.GetString(295249), StringTable.GetString(955617))
+				_errorText = ListSamples.ReplaceWithMode(0, Fit2Mdls(NumOK).FuncSym0(Fit2Mdls(NumOK).FPT.YTransNo), StringTable.ReadString(295249), StringTable.ReadString(955617))
 
 				SetPlotTitles(Fit2Mdls(NumOK))
 				ApplyParameterBounds(Fit2Mdls(NumOK))

@@ -75,17 +75,17 @@ Namespace Reporting
                     Select Case .ShowByGroups
                         Case TextLineLabels.AsOneLine
                             'Do here for one line per variable (labtype)
-                            If Pass = 1 Then LegendLayout.AddLegendSection(ColumnId, TemplateOption.Legend.TLab(k).NewColumn, TemplateOption.Legend)
+                            If Pass = 1 Then LegendLayout.AddLegendSection(ColumnId, TemplateOption.Legend.TextLabels(k).NewColumn, TemplateOption.Legend)
 
                             'fill in the text structure first,  have they decided to use default text structure
                             If .CustomFont = OffOn.Off Then
                                 ' The default text starts from the shared label TLab(0), and its
                                 ' colour is then chosen by the legend colour source.
-                                TxT = TemplateOption.Legend.TLab(0).TxT.Clone
+                                TxT = TemplateOption.Legend.TextLabels(0).TxT.Clone
 
                                 Select Case TemplateOption.Legend.TLabColorSource
                                     Case TextLabelStyle.Custom
-                                        TxT.Color = TemplateOption.Legend.TLab(0).TxT.Color
+                                        TxT.Color = TemplateOption.Legend.TextLabels(0).TxT.Color
                                     Case TextLabelStyle.Symbol
                                         Line = AxisHelper.GetLineFormat(LineF.Border.Line)
                                         TxT.Color = AxisScaling.GetFillArgb(Line.Fill)
@@ -114,7 +114,7 @@ Namespace Reporting
                             If .CustomLayout = OffOn.Off Then
                                 ' The layout style comes from the shared label unless this label
                                 ' has a custom layout.
-                                AxisScaling.CopyTextLineStyle(TemplateOption.Legend.TLab(0).TxT, TxT)
+                                AxisScaling.CopyTextLineStyle(TemplateOption.Legend.TextLabels(0).TxT, TxT)
                             Else
                                 AxisScaling.CopyTextLineStyle(.TxT, TxT)
                             End If
@@ -123,7 +123,7 @@ Namespace Reporting
                             TxT.VertAlign(TxT.LayType) = VertPos.Left
                             ' The row text is always this layer's own label text, whichever font
                             ' source was used.
-                            TxT.Text = TemplateOption.Legend.TLab(k).TxT.Text
+                            TxT.Text = TemplateOption.Legend.TextLabels(k).TxT.Text
 
                             'save the text label width/height/vert space top
                             TemplateOption.Legend.EntryId = TemplateOption.Legend.EntryId + 1
@@ -152,12 +152,12 @@ Namespace Reporting
                                     WidthText = .TWidth : HeightText = .THeight
 
                                     'sort out the width
-                                    If (TemplateOption.Legend.TLab(k).CustomLength = OffOn.Off) Then
+                                    If (TemplateOption.Legend.TextLabels(k).CustomLength = OffOn.Off) Then
                                         ' The line length comes from the shared label unless this
                                         ' label has a custom length.
-                                        .LineLength = TemplateOption.Legend.TLab(0).Length
+                                        .LineLength = TemplateOption.Legend.TextLabels(0).Length
                                     Else
-                                        .LineLength = TemplateOption.Legend.TLab(k).Length
+                                        .LineLength = TemplateOption.Legend.TextLabels(k).Length
                                     End If
 
                                     'Sort out the width info that is available
@@ -166,10 +166,10 @@ Namespace Reporting
                                     ' the common width from TLab(0) when the width source is
                                     ' shared, otherwise the plotted line's own width.
                                     If (TemplateOption.Legend.TLabWidthSource = SourceType.CommonSource) Then
-                                        .LineWidth = TemplateOption.Legend.TLab(0).Width
+                                        .LineWidth = TemplateOption.Legend.TextLabels(0).Width
                                     End If
-                                    If (TemplateOption.Legend.TLab(k).CustomWidth = OffOn.On) Then
-                                        .LineWidth = TemplateOption.Legend.TLab(k).Width
+                                    If (TemplateOption.Legend.TextLabels(k).CustomWidth = OffOn.On) Then
+                                        .LineWidth = TemplateOption.Legend.TextLabels(k).Width
                                     End If
 
                                     'reset the group
@@ -230,7 +230,7 @@ Namespace Reporting
                                 Case LegendLayoutPass.LegendDimensionPass
                                     'Store the line length depandent
                                     'first get width of symbol area
-                                    If (TemplateOption.Legend.TLab(k).ShowVertSpace <> OffOn.Off) Then TemplateOption.Legend.Entry(TemplateOption.Legend.EntryId).VerticalSpace = TemplateOption.Legend.TLab(k).VerticalSpace
+                                    If (TemplateOption.Legend.TextLabels(k).ShowVertSpace <> OffOn.Off) Then TemplateOption.Legend.Entry(TemplateOption.Legend.EntryId).VerticalSpace = TemplateOption.Legend.TextLabels(k).VerticalSpace
 
                                 Case LegendLayoutPass.LegendDrawPass
                                     'First draw the label icon
@@ -244,8 +244,8 @@ Namespace Reporting
                                         .Height = TemplateOption.Legend.VertPosition
                                         .TitleHeight = TitleHeight : .TitleWidth = TitleWidth
                                         .WidthText = WidthText : .WidthSymbol = LineY
-                                        If (TemplateOption.Legend.TLab(k).ShowVertSpace <> OffOn.Off) Then
-                                            .VerticalSpace = TemplateOption.Legend.TLab(k).VerticalSpace
+                                        If (TemplateOption.Legend.TextLabels(k).ShowVertSpace <> OffOn.Off) Then
+                                            .VerticalSpace = TemplateOption.Legend.TextLabels(k).VerticalSpace
                                         End If
                                     End With
                                 Case LegendLayoutPass.LegendPositionFullPass
@@ -269,7 +269,7 @@ Namespace Reporting
                                     ' even.
                                     YfromTop = TemplateOption.Legend.Top + TemplateOption.Legend.MarginInside(2) + TemplateOption.Legend.THeightTitle + TemplateOption.Legend.SpacingBefore + TemplateOption.Legend.Entry(TemplateOption.Legend.EntryId).Vert
 
-                                    If (TemplateOption.Legend.TLab(k).CustomTitle = OffOn.On) Then
+                                    If (TemplateOption.Legend.TextLabels(k).CustomTitle = OffOn.On) Then
                                         ' The title spans the whole entry width and starts at the
                                         ' symbol column's left edge.
                                         TitleEntryWidth = TemplateOption.Legend.Entry(TemplateOption.Legend.EntryId).WidthEntry
@@ -375,8 +375,8 @@ Namespace Reporting
                             ' The extra vertical space moves later rows only in a vertical legend.
                             ' In a horizontal legend it is only recorded on the entry.
                             If (TemplateOption.Legend.Orientation = DisplayType.Vertical) Then
-                                If (TemplateOption.Legend.TLab(k).ShowVertSpace <> OffOn.Off) Then
-                                    TemplateOption.Legend.VertPosition = TemplateOption.Legend.VertPosition + TemplateOption.Legend.TLab(k).VerticalSpace
+                                If (TemplateOption.Legend.TextLabels(k).ShowVertSpace <> OffOn.Off) Then
+                                    TemplateOption.Legend.VertPosition = TemplateOption.Legend.VertPosition + TemplateOption.Legend.TextLabels(k).VerticalSpace
                                 End If
                             End If
 
@@ -405,7 +405,7 @@ Namespace Reporting
                             ' because every shown group overwrites it. If no group is shown it
                             ' stays 0.
                             For i = 1 To TemplateOption.PlotDataSet.NumGroups
-                                If TemplateOption.Legend.GLab(i).Show Then
+                                If TemplateOption.Legend.GroupLabels(i).Show Then
                                     Startline = i
                                 End If
                             Next i
@@ -414,12 +414,12 @@ Namespace Reporting
                             ' shown index. With no shown group both stay 0, and the group loops
                             ' below add no entries.
                             For i = 1 To TemplateOption.PlotDataSet.NumGroups
-                                If TemplateOption.Legend.GLab(i).Show Then
+                                If TemplateOption.Legend.GroupLabels(i).Show Then
                                     Endline = i : Exit For
                                 End If
                             Next
 
-                            Select Case TemplateOption.Legend.TLab(k).ShowSymbols
+                            Select Case TemplateOption.Legend.TextLabels(k).ShowSymbols
                                 Case TextLabelSymbols.SymbolForEachVariable
 
                                     ' Each group adds its own legend entry.

@@ -456,7 +456,7 @@ Partial Module KMPlotFileModule
                     'in this case we want everything black, no matter what the groups settings are.
                     If numGroups > 1 Then lineFormat.Fill.Reset(Drawing.Color.Black)
 
-                    Dim labelText As String = legend.TLab(labelIndex).TxT.Text
+                    Dim labelText As String = legend.TextLabels(labelIndex).TxT.Text
                     LegendLayout.DrawLegendEntry(1, graphType, labelIndex, entryIndex, labelText, True, True, legend, lineFormat, graphics)
                 Case 1
 
@@ -465,7 +465,7 @@ Partial Module KMPlotFileModule
                     ' numGroups, so isFirst and isLast mark display order.
                     For index As Integer = 1 To numGroups
                         Dim groupId As Integer = legend.GroupOrder(index)
-                        If Not legend.GLab(groupId).Show = 0 And legend.GLab(groupId).ShowGroup = True Then
+                        If Not legend.GroupLabels(groupId).Show = 0 And legend.GroupLabels(groupId).ShowGroup = True Then
                             lastShown = groupId
                         End If
                     Next
@@ -473,7 +473,7 @@ Partial Module KMPlotFileModule
                     Dim firstShown As Integer = 0
                     For index As Integer = 1 To numGroups
                         Dim groupId As Integer = legend.GroupOrder(index)
-                        If Not legend.GLab(groupId).Show = 0 And legend.GLab(groupId).ShowGroup = True Then
+                        If Not legend.GroupLabels(groupId).Show = 0 And legend.GroupLabels(groupId).ShowGroup = True Then
                             firstShown = groupId
                             Exit For
                         End If
@@ -482,21 +482,21 @@ Partial Module KMPlotFileModule
                     entryIndex = 0
                     For position As Integer = 1 To legend.NumGLab
                         Dim groupId As Integer = legend.GroupOrder(position)
-                        If Not legend.GLab(groupId).Show = 0 And legend.GLab(groupId).ShowGroup = True And groupId <= numGroups Then
+                        If Not legend.GroupLabels(groupId).Show = 0 And legend.GroupLabels(groupId).ShowGroup = True And groupId <= numGroups Then
                             groupFormat = AxisHelper.ResolveLineFormat(groupId, lineType.Line, plotLines, baseLines)
 
                             Dim groupText As String
-                            If legend.GLab(groupId).CustomLabel = 0 Then
+                            If legend.GroupLabels(groupId).CustomLabel = 0 Then
                                 groupText = baseLines.Group(groupId).Text
                             Else
-                                groupText = legend.GLab(groupId).TxT.Text
+                                groupText = legend.GroupLabels(groupId).TxT.Text
                             End If
 
                             Dim combiningText, variableText, labelText As String
                             ' With group text Group A, combining text " - " and variable text
                             ' Median, orders 0 to 3 give "Group A - Median", "Median - Group A",
                             ' "Group A" and "Median".
-                            Select Case legend.TLab(labelIndex).LabelOrder
+                            Select Case legend.TextLabels(labelIndex).LabelOrder
                                 Case Is = 0
                                     combiningText = legend.TLab(labelIndex).CombiningText
                                     variableText = legend.TLab(labelIndex).TxT.Text

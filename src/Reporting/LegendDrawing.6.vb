@@ -97,14 +97,14 @@ Partial Module LegendDrawing
                         ' Sections are added only in stage 1, one per entry. Later stages reuse
                         ' that layout.
                         If Stage = 1 Then
-                            LegendLayout.AddLegendSection(i, BPStruct.Legend.TLab(n).NewColumn, BPStruct.Legend)
+                            LegendLayout.AddLegendSection(i, BPStruct.Legend.TextLabels(n).NewColumn, BPStruct.Legend)
                         End If
 
 
                         Select Case BPStruct.Legend.TLabColorSource
 
                             Case 0
-                                TextStruct.Color = BPStruct.Legend.TLab(1).TxT.Color
+                                TextStruct.Color = BPStruct.Legend.TextLabels(1).TxT.Color
 
                             Case 1
                                 objLine = AxisHelper.GetLineFormat(1, ThisLine.Line, BPStruct.Box.Side(0).BoxFill)
@@ -113,12 +113,12 @@ Partial Module LegendDrawing
 
                         End Select
 
-                        If BPStruct.Legend.TLab(n).CustomFont = 0 Then
-                            TextStruct = CType(BPStruct.Legend.TLab(1).TxT.Clone, TextLineStructure)
+                        If BPStruct.Legend.TextLabels(n).CustomFont = 0 Then
+                            TextStruct = CType(BPStruct.Legend.TextLabels(1).TxT.Clone, TextLineStructure)
                             Select Case BPStruct.Legend.TLabColorSource
 
                                 Case 0
-                                    TextStruct.Color = BPStruct.Legend.TLab(1).TxT.Color
+                                    TextStruct.Color = BPStruct.Legend.TextLabels(1).TxT.Color
 
                                 Case 1
                                     objLine = AxisHelper.GetLineFormat(1, ThisLine.Line, BPStruct.Box.Side(0).BoxFill)
@@ -128,14 +128,14 @@ Partial Module LegendDrawing
 
 
                         Else
-                            TextStruct = CType(BPStruct.Legend.TLab(n).TxT.Clone, TextLineStructure)
+                            TextStruct = CType(BPStruct.Legend.TextLabels(n).TxT.Clone, TextLineStructure)
                         End If
 
 
-                        If BPStruct.Legend.TLab(n).CustomLayout = 0 Then
-                            AxisScaling.CopyTextLineStyle(BPStruct.Legend.TLab(1).TxT, TextStruct)
+                        If BPStruct.Legend.TextLabels(n).CustomLayout = 0 Then
+                            AxisScaling.CopyTextLineStyle(BPStruct.Legend.TextLabels(1).TxT, TextStruct)
                         Else
-                            AxisScaling.CopyTextLineStyle(BPStruct.Legend.TLab(n).TxT, TextStruct)
+                            AxisScaling.CopyTextLineStyle(BPStruct.Legend.TextLabels(n).TxT, TextStruct)
                         End If
 
 
@@ -143,7 +143,7 @@ Partial Module LegendDrawing
                         ' style copy, so a copied alignment never overrides it.
                         TextStruct.VertAlign(TextStruct.LayType) = 0
 
-                        TextStruct.Text = BPStruct.Legend.TLab(n).TxT.Text
+                        TextStruct.Text = BPStruct.Legend.TextLabels(n).TxT.Text
                         ' EntryId is advanced before Entry is read or written, so a pass uses
                         ' slots starting one above its initial value. Every stage advances it once
                         ' per shown entry. The same entry reaches the same slot in each stage only
@@ -156,46 +156,46 @@ Partial Module LegendDrawing
                                 'need to create string to check width
                                 BPStruct.Legend.NumEntries += 1
 
-                                If BPStruct.Legend.TLab(n).CustomTitle = 1 Then
-                                    ChartRenderer2.MeasureTextLine(TitleStruct, BPStruct.Legend.TLab(n).TitleWidth, BPStruct.Legend.TLab(n).TitleHeight, g)
+                                If BPStruct.Legend.TextLabels(n).CustomTitle = 1 Then
+                                    ChartRenderer2.MeasureTextLine(TitleStruct, BPStruct.Legend.TextLabels(n).TitleWidth, BPStruct.Legend.TextLabels(n).TitleHeight, g)
                                 Else
-                                    BPStruct.Legend.TLab(n).TitleWidth = 0
-                                    BPStruct.Legend.TLab(n).TitleHeight = 0
+                                    BPStruct.Legend.TextLabels(n).TitleWidth = 0
+                                    BPStruct.Legend.TextLabels(n).TitleHeight = 0
                                 End If
 
                                 ' Stages 2 and 3 read TWidth, THeight, TitleWidth, TitleHeight and
                                 ' LineWidth from TLab(n) as stage 1 stored them. Stage 1 must
                                 ' therefore run first.
-                                sngTitleHeight = BPStruct.Legend.TLab(n).TitleHeight
-                                sngTitleWidth = BPStruct.Legend.TLab(n).TitleWidth
+                                sngTitleHeight = BPStruct.Legend.TextLabels(n).TitleHeight
+                                sngTitleWidth = BPStruct.Legend.TextLabels(n).TitleWidth
 
-                                ChartRenderer2.MeasureTextLine(TextStruct, BPStruct.Legend.TLab(n).TWidth, BPStruct.Legend.TLab(n).THeight, g)
+                                ChartRenderer2.MeasureTextLine(TextStruct, BPStruct.Legend.TextLabels(n).TWidth, BPStruct.Legend.TextLabels(n).THeight, g)
 
 
                                 ' MaxTHeight only grows, so it carries the tallest text measured
                                 ' so far.
-                                If BPStruct.Legend.TLab(n).THeight > BPStruct.Legend.MaxTHeight Then
-                                    BPStruct.Legend.MaxTHeight = BPStruct.Legend.TLab(n).THeight
+                                If BPStruct.Legend.TextLabels(n).THeight > BPStruct.Legend.MaxTHeight Then
+                                    BPStruct.Legend.MaxTHeight = BPStruct.Legend.TextLabels(n).THeight
                                 End If
 
-                                sngStringWidth = BPStruct.Legend.TLab(n).TWidth
-                                sngStringHeight = BPStruct.Legend.TLab(n).THeight
+                                sngStringWidth = BPStruct.Legend.TextLabels(n).TWidth
+                                sngStringHeight = BPStruct.Legend.TextLabels(n).THeight
 
 
                                 ' Without a custom length the line length comes from
                                 ' TLab(0).Length.
-                                If BPStruct.Legend.TLab(n).CustomLength = 0 Then
-                                    BPStruct.Legend.TLab(n).LineLength = BPStruct.Legend.TLab(0).Length
+                                If BPStruct.Legend.TextLabels(n).CustomLength = 0 Then
+                                    BPStruct.Legend.TextLabels(n).LineLength = BPStruct.Legend.TextLabels(0).Length
                                 Else
-                                    BPStruct.Legend.TLab(n).LineLength = BPStruct.Legend.TLab(n).Length
+                                    BPStruct.Legend.TextLabels(n).LineLength = BPStruct.Legend.TextLabels(n).Length
                                 End If
 
                                 ' The precedence is the line's own group 0 width, then
                                 ' TLab(0).Width when TLabWidthSource is 1, then the label's custom
                                 ' width.
-                                BPStruct.Legend.TLab(n).LineWidth = ThisLine.Line.Group(0).Style.Width
-                                If BPStruct.Legend.TLabWidthSource = 1 Then BPStruct.Legend.TLab(n).LineWidth = BPStruct.Legend.TLab(0).Width
-                                If BPStruct.Legend.TLab(n).CustomWidth = 1 Then BPStruct.Legend.TLab(n).LineWidth = BPStruct.Legend.TLab(n).Width
+                                BPStruct.Legend.TextLabels(n).LineWidth = ThisLine.Line.Group(0).Style.Width
+                                If BPStruct.Legend.TLabWidthSource = 1 Then BPStruct.Legend.TextLabels(n).LineWidth = BPStruct.Legend.TextLabels(0).Width
+                                If BPStruct.Legend.TextLabels(n).CustomWidth = 1 Then BPStruct.Legend.TextLabels(n).LineWidth = BPStruct.Legend.TextLabels(n).Width
 
 
                                 ' A non-grouped entry uses group 0 formatting.
@@ -203,28 +203,28 @@ Partial Module LegendDrawing
 
                             Case 2
 
-                                sngStringWidth = BPStruct.Legend.TLab(n).TWidth
-                                sngStringHeight = BPStruct.Legend.TLab(n).THeight
+                                sngStringWidth = BPStruct.Legend.TextLabels(n).TWidth
+                                sngStringHeight = BPStruct.Legend.TextLabels(n).THeight
 
                                 'need title dims for first string
-                                sngTitleHeight = BPStruct.Legend.TLab(n).TitleHeight
-                                sngTitleWidth = BPStruct.Legend.TLab(n).TitleWidth
+                                sngTitleHeight = BPStruct.Legend.TextLabels(n).TitleHeight
+                                sngTitleWidth = BPStruct.Legend.TextLabels(n).TitleWidth
 
 
                                 ' The width resolved in stage 1 is written onto the clone's group
                                 ' 0.
-                                ThisLine.Line.Group(0).Style.Width = CInt(BPStruct.Legend.TLab(n).LineWidth)
+                                ThisLine.Line.Group(0).Style.Width = CInt(BPStruct.Legend.TextLabels(n).LineWidth)
 
 
                             Case 3
 
-                                sngStringWidth = BPStruct.Legend.TLab(n).TWidth
-                                sngStringHeight = BPStruct.Legend.TLab(n).THeight
+                                sngStringWidth = BPStruct.Legend.TextLabels(n).TWidth
+                                sngStringHeight = BPStruct.Legend.TextLabels(n).THeight
 
 
                                 'need title dims for first string
-                                sngTitleHeight = BPStruct.Legend.TLab(n).TitleHeight
-                                sngTitleWidth = BPStruct.Legend.TLab(n).TitleWidth
+                                sngTitleHeight = BPStruct.Legend.TextLabels(n).TitleHeight
+                                sngTitleWidth = BPStruct.Legend.TextLabels(n).TitleWidth
 
                                 ThisLine.Line.Grp = 0
 
@@ -246,18 +246,18 @@ Partial Module LegendDrawing
 
                                         ' The line sample adds 1.2 times its width to the text
                                         ' height. Text 14 high with line width 5 adds 6.
-                                        EntryHeight = SpecialFunctions.Add(sngStringHeight, BPStruct.Legend.TLab(n).LineWidth * MaxLineHeight)
+                                        EntryHeight = SpecialFunctions.Add(sngStringHeight, BPStruct.Legend.TextLabels(n).LineWidth * MaxLineHeight)
 
                                     Case 2, 3
 
-                                        EntryHeight = SpecialFunctions.Add(BPStruct.Legend.MaxBoxHeight, BPStruct.Legend.TLab(n).LineWidth * MaxLineHeight)
+                                        EntryHeight = SpecialFunctions.Add(BPStruct.Legend.MaxBoxHeight, BPStruct.Legend.TextLabels(n).LineWidth * MaxLineHeight)
 
                                 End Select
 
 
                             Case 1
 
-                                EntryHeight = SpecialFunctions.Add(sngStringHeight, BPStruct.Legend.TLab(n).LineWidth * MaxLineHeight)
+                                EntryHeight = SpecialFunctions.Add(sngStringHeight, BPStruct.Legend.TextLabels(n).LineWidth * MaxLineHeight)
 
                         End Select
 
@@ -279,15 +279,15 @@ Partial Module LegendDrawing
                             Case 1
                                 ' Without ShowVertSpace the slot keeps whatever VerticalSpace it
                                 ' already held.
-                                If BPStruct.Legend.TLab(n).ShowVertSpace <> 0 Then
-                                    BPStruct.Legend.Entry(BPStruct.Legend.EntryId).VerticalSpace = BPStruct.Legend.TLab(n).VerticalSpace
+                                If BPStruct.Legend.TextLabels(n).ShowVertSpace <> 0 Then
+                                    BPStruct.Legend.Entry(BPStruct.Legend.EntryId).VerticalSpace = BPStruct.Legend.TextLabels(n).VerticalSpace
                                 End If
 
 
                             Case 2
 
 
-                                Dim LineLength As Single = BPStruct.Legend.TLab(n).LineLength
+                                Dim LineLength As Single = BPStruct.Legend.TextLabels(n).LineLength
 
                                 With BPStruct.Legend.Entry(BPStruct.Legend.EntryId)
 
@@ -300,8 +300,8 @@ Partial Module LegendDrawing
                                     .WidthText = sngStringWidth
                                     .WidthSymbol = LineLength
 
-                                    If BPStruct.Legend.TLab(n).ShowVertSpace <> 0 Then
-                                        .VerticalSpace = BPStruct.Legend.TLab(n).VerticalSpace
+                                    If BPStruct.Legend.TextLabels(n).ShowVertSpace <> 0 Then
+                                        .VerticalSpace = BPStruct.Legend.TextLabels(n).VerticalSpace
                                     End If
 
                                 End With
@@ -321,7 +321,7 @@ Partial Module LegendDrawing
                                 Dim TextStartX As Single
                                 Dim TextStartY As Integer
 
-                                ThisLine.Line.Group(0).Style.Width = CInt(BPStruct.Legend.TLab(n).LineWidth)
+                                ThisLine.Line.Group(0).Style.Width = CInt(BPStruct.Legend.TextLabels(n).LineWidth)
                                 ' Orientation 1 takes the symbol height from the entry's
                                 ' MaxHeight. Otherwise the entry's own computed height is used.
                                 If BPStruct.Legend.Orientation = 1 Then
@@ -335,7 +335,7 @@ Partial Module LegendDrawing
                                 TextStartY = CInt(BPStruct.Legend.Top + BPStruct.Legend.MarginInside(2) _
                                                   + BPStruct.Legend.THeightTitle + BPStruct.Legend.SpacingBefore + BPStruct.Legend.Entry(BPStruct.Legend.EntryId).Vert)
 
-                                If BPStruct.Legend.TLab(n).CustomTitle = 1 Then
+                                If BPStruct.Legend.TextLabels(n).CustomTitle = 1 Then
 
                                     Dim TitleEndX As Single
                                     Dim TitleStartX As Single
@@ -414,8 +414,8 @@ Partial Module LegendDrawing
                         ' VerticalSpace moves later entries down only in orientation 0. In
                         ' orientation 1 it is only recorded on the entry.
                         If BPStruct.Legend.Orientation = 0 Then
-                            If BPStruct.Legend.TLab(n).ShowVertSpace <> 0 Then
-                                BPStruct.Legend.VertPosition = BPStruct.Legend.VertPosition + BPStruct.Legend.TLab(n).VerticalSpace
+                            If BPStruct.Legend.TextLabels(n).ShowVertSpace <> 0 Then
+                                BPStruct.Legend.VertPosition = BPStruct.Legend.VertPosition + BPStruct.Legend.TextLabels(n).VerticalSpace
                             End If
                         End If
 
@@ -448,7 +448,7 @@ Partial Module LegendDrawing
                         Dim m As Integer
                         For m = 1 To BPStruct.PlotData.NumGroups
 
-                            If BPStruct.Legend.GLab(m).Show <> 0 Then
+                            If BPStruct.Legend.GroupLabels(m).Show <> 0 Then
                                 CountEntries = m
                             End If
 
@@ -461,14 +461,14 @@ Partial Module LegendDrawing
                         Dim CountTitle As Integer = 0
 
                         For l = 1 To BPStruct.PlotData.NumGroups
-                            If BPStruct.Legend.GLab(l).Show <> 0 Then
+                            If BPStruct.Legend.GroupLabels(l).Show <> 0 Then
                                 CountTitle = l
                                 Exit For
                             End If
                         Next l
 
 
-                        Select Case BPStruct.Legend.TLab(n).ShowSymbols
+                        Select Case BPStruct.Legend.TextLabels(n).ShowSymbols
 
                             Case 0
 

@@ -188,7 +188,7 @@ Partial Module LegendDrawing
             PlotData.DataWidth = 500
             PlotData.DataHeight = 500
 
-            PlotData.BackgroundFrame.Init(Enums._ObjectNumType.One,
+            PlotData.BackgroundFrame.Configure(Enums._ObjectNumType.One,
                                           Enums._LineDirection.Diagonal,
                                           4,
                                           Color.Black)
@@ -399,7 +399,7 @@ Partial Module LegendDrawing
                 Legend.EntryOrder(i) = i
             Next
             Legend.Fill.Reset(Color.White)
-            Legend.Frame.Init(Enums._ObjectNumType.One,
+            Legend.Frame.Configure(Enums._ObjectNumType.One,
                               Enums._LineDirection.Diagonal,
                               1, Color.Black)
             Legend.FrameAddEnds.SetActive(0)
@@ -555,13 +555,13 @@ Partial Module LegendDrawing
                 If inputType = Enums._ProcDataInputType.DiffsPlot Or inputType = Enums._ProcDataInputType.DiffsPlot1 Then
                     .Active = 1
                     .Txt = StringTable.ReadString(5922)
-                    .Line.Init(Enums._ObjectNumType.One,
+                    .Line.Configure(Enums._ObjectNumType.One,
                                Enums._ObjectFormatSource.SingleBase,
                                0, 0, 0, 17, 1, Color.Red)
                 Else
                     .Active = 0
                     .Txt = ""
-                    .Line.Init(Enums._ObjectNumType.One,
+                    .Line.Configure(Enums._ObjectNumType.One,
                                Enums._LineDirection.Horizontal,
                                1, Color.DarkBlue)
                 End If
@@ -571,7 +571,7 @@ Partial Module LegendDrawing
             With GridLine2(1)
                 .Active = 0
                 .Txt = ""
-                .Line.Init(Enums._ObjectNumType.One,
+                .Line.Configure(Enums._ObjectNumType.One,
                            Enums._LineDirection.Horizontal,
                            1, Color.DarkBlue)
                 .LineAddEnds.SetActive(1)
@@ -580,7 +580,7 @@ Partial Module LegendDrawing
             With GridLine1(0)
                 .Active = 0
                 .Txt = ""
-                .Line.Init(Enums._ObjectNumType.One,
+                .Line.Configure(Enums._ObjectNumType.One,
                            Enums._LineDirection.Vertical,
                            1, Color.DarkRed)
                 .LineAddEnds.SetActive(1)
@@ -589,7 +589,7 @@ Partial Module LegendDrawing
             With GridLine2(0)
                 .Active = 0
                 .Txt = ""
-                .Line.Init(Enums._ObjectNumType.One,
+                .Line.Configure(Enums._ObjectNumType.One,
                            Enums._LineDirection.Vertical,
                            1, Color.DarkRed)
                 .LineAddEnds.SetActive(1)
@@ -615,7 +615,7 @@ Partial Module LegendDrawing
                 .Scale = 1
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Init(Enums._ObjectNumType.One,
+                .Line.Configure(Enums._ObjectNumType.One,
                            Enums._LineDirection.Vertical,
                            1,
                            Color.Black)
@@ -630,7 +630,7 @@ Partial Module LegendDrawing
                 .Scale = 1
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Init(Enums._ObjectNumType.One,
+                .Line.Configure(Enums._ObjectNumType.One,
                            Enums._LineDirection.Vertical,
                            1, Color.Black)
                 .LineAddEnds.SetActive(1)
@@ -644,7 +644,7 @@ Partial Module LegendDrawing
                 .Scale = 0
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Init(Enums._ObjectNumType.One,
+                .Line.Configure(Enums._ObjectNumType.One,
                            Enums._LineDirection.Vertical,
                            1, Color.Black)
                 .LineAddEnds.SetActive(1)
@@ -658,7 +658,7 @@ Partial Module LegendDrawing
                 .Scale = 0
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Init(Enums._ObjectNumType.One,
+                .Line.Configure(Enums._ObjectNumType.One,
                            Enums._LineDirection.Vertical,
                            1, Color.Black)
                 .LineAddEnds.SetActive(1)

@@ -63,7 +63,7 @@ Partial Module LegendLayout
 								' With more than one group the single entry cannot stand for one
 								' group's color, so its fill is set to black.
 								If cpl > 1 Then NewLine.Fill.Reset(Color.Black)
-								LegendAddPrint = Legend.TLab(Lo).TxT.Text
+								LegendAddPrint = Legend.TextLabels(Lo).TxT.Text
 
 								DrawLegendEntry(1, rn, Lo, Site, _
 								LegendAddPrint, True, True, Legend, NewLine, g)
@@ -82,7 +82,7 @@ Partial Module LegendLayout
 									' LabelOrder 0 puts the prefix before the text, 1 the text
 									' before the prefix, 2 shows the prefix only and 3 the text
 									' only.
-									Select Case Legend.TLab(Lo).LabelOrder
+									Select Case Legend.TextLabels(Lo).LabelOrder
 										Case 0
 											OutString = ""
 											OutString1 = Legend.TLab(Lo).TxT.Text

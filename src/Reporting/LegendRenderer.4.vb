@@ -114,13 +114,13 @@ Namespace Reporting
                         If pass = 1 Then
                            ' Column sections are registered only in pass 1. Passes 2 and 3 rely on
                            ' the layout built from them.
-                           LegendLayout.AddLegendSection(columnIndex, plot.Legend.TLab(labelIndex).NewColumn, plot.Legend)
+                           LegendLayout.AddLegendSection(columnIndex, plot.Legend.TextLabels(labelIndex).NewColumn, plot.Legend)
                         End If
 
                         'text symbol
                         Select Case plot.Legend.TLabColorSource
                            Case 0
-                              entryText.Color = plot.Legend.TLab(1).TxT.Color
+                              entryText.Color = plot.Legend.TextLabels(1).TxT.Color
                            Case 1
                               lineFormat = AxisHelper.GetLineFormat(1, lineEntry.Line, plot.Box.Side(0).BoxFill)
                               entryText.Color = AxisScaling.GetFillArgb(lineFormat.Fill)
@@ -130,10 +130,10 @@ Namespace Reporting
                         ' comes either from that template or from the line's fill (TLabColorSource
                         ' 1). Otherwise the label's own TxT is used, including its own colour.
                         If .CustomFont = 0 Then
-                           entryText = CType(plot.Legend.TLab(1).TxT.Clone, LegendStructures.TextLineStructure)
+                           entryText = CType(plot.Legend.TextLabels(1).TxT.Clone, LegendStructures.TextLineStructure)
                            Select Case plot.Legend.TLabColorSource
                               Case 0
-                                 entryText.Color = plot.Legend.TLab(1).TxT.Color
+                                 entryText.Color = plot.Legend.TextLabels(1).TxT.Color
                               Case 1
                                  lineFormat = AxisHelper.GetLineFormat(1, lineEntry.Line, plot.Box.Side(0).BoxFill)
                                  entryText.Color = AxisScaling.GetFillArgb(lineFormat.Fill)
@@ -145,7 +145,7 @@ Namespace Reporting
                         ' The style is copied after the clone and before the overrides below. The
                         ' order matters because the clone replaces the whole structure.
                         If .CustomLayout = 0 Then
-                           AxisScaling.CopyTextLineStyle(plot.Legend.TLab(1).TxT, entryText)
+                           AxisScaling.CopyTextLineStyle(plot.Legend.TextLabels(1).TxT, entryText)
                         Else
                            AxisScaling.CopyTextLineStyle(.TxT, entryText)
                         End If
@@ -154,7 +154,7 @@ Namespace Reporting
                         entryText.VertAlign(entryText.LayType) = 0
                         ' The text must be set last, because the clone above can come from TLab(1)
                         ' and would otherwise show that label's text.
-                        entryText.Text = plot.Legend.TLab(labelIndex).TxT.Text
+                        entryText.Text = plot.Legend.TextLabels(labelIndex).TxT.Text
                         ' EntryId is incremented before use, so this entry's slot is the new
                         ' EntryId. The Entry array is grown below before the first access by that
                         ' index in this branch.
@@ -181,20 +181,20 @@ Namespace Reporting
                               textHeight = .THeight
                               ' Without a custom length, the line length falls back to the value
                               ' in TLab(0).
-                              If plot.Legend.TLab(labelIndex).CustomLength = 0 Then
-                                 .LineLength = plot.Legend.TLab(0).Length
+                              If plot.Legend.TextLabels(labelIndex).CustomLength = 0 Then
+                                 .LineLength = plot.Legend.TextLabels(0).Length
                               Else
-                                 .LineLength = plot.Legend.TLab(labelIndex).Length
+                                 .LineLength = plot.Legend.TextLabels(labelIndex).Length
                               End If
                               ' Width precedence, where the last assignment wins: the line style
                               ' width, then TLab(0).Width if TLabWidthSource is 1, then the
                               ' label's own Width if CustomWidth is 1.
                               .LineWidth = lineEntry.Line.Group(0).Style.Width
                               If plot.Legend.TLabWidthSource = 1 Then
-                                 .LineWidth = plot.Legend.TLab(0).Width
+                                 .LineWidth = plot.Legend.TextLabels(0).Width
                               End If
-                              If plot.Legend.TLab(labelIndex).CustomWidth = 1 Then
-                                 .LineWidth = plot.Legend.TLab(labelIndex).Width
+                              If plot.Legend.TextLabels(labelIndex).CustomWidth = 1 Then
+                                 .LineWidth = plot.Legend.TextLabels(labelIndex).Width
                               End If
                               ' Grp 0 draws the segment with the Group(0) style rather than a
                               ' per-group style.
@@ -247,8 +247,8 @@ Namespace Reporting
 
                         Select Case pass
                            Case 1
-                              If (plot.Legend.TLab(labelIndex).ShowVertSpace <> 0) Then
-                                 plot.Legend.Entry(plot.Legend.EntryId).VerticalSpace = plot.Legend.TLab(labelIndex).VerticalSpace
+                              If (plot.Legend.TextLabels(labelIndex).ShowVertSpace <> 0) Then
+                                 plot.Legend.Entry(plot.Legend.EntryId).VerticalSpace = plot.Legend.TextLabels(labelIndex).VerticalSpace
                               End If
                            Case 2
                               symbolWidth = .LineLength
@@ -261,8 +261,8 @@ Namespace Reporting
                                  .TitleWidth = titleWidth
                                  .WidthText = textWidth
                                  .WidthSymbol = symbolWidth
-                                 If (plot.Legend.TLab(labelIndex).ShowVertSpace <> 0) Then
-                                    .VerticalSpace = plot.Legend.TLab(labelIndex).VerticalSpace
+                                 If (plot.Legend.TextLabels(labelIndex).ShowVertSpace <> 0) Then
+                                    .VerticalSpace = plot.Legend.TextLabels(labelIndex).VerticalSpace
                                  End If
                               End With
 
@@ -286,7 +286,7 @@ Namespace Reporting
                                                plot.Legend.Entry(plot.Legend.EntryId).Vert)
 
                               'do we have title ?
-                              If plot.Legend.TLab(labelIndex).CustomTitle = 1 Then
+                              If plot.Legend.TextLabels(labelIndex).CustomTitle = 1 Then
                                  titleBoxWidth = plot.Legend.Entry(plot.Legend.EntryId).WidthEntry
                                  'use the combined width for the title
                                  'x
@@ -364,9 +364,9 @@ Namespace Reporting
                         plot.Legend.VertPosition += plot.Legend.SpacingBefore + plot.Legend.SpacingAfter 'add skip of the complete entry
                         'add vertical space between lines if necessary
                         '-------------------------------------
-                        If (plot.Legend.Orientation = 0) AndAlso (plot.Legend.TLab(labelIndex).ShowVertSpace <> 0) Then
+                        If (plot.Legend.Orientation = 0) AndAlso (plot.Legend.TextLabels(labelIndex).ShowVertSpace <> 0) Then
                            ' Extra vertical space is added only in vertical orientation.
-                           plot.Legend.VertPosition += plot.Legend.TLab(labelIndex).VerticalSpace
+                           plot.Legend.VertPosition += plot.Legend.TextLabels(labelIndex).VerticalSpace
                         End If
                         'adjust legend max box height within the entry for column splitting
                         '--------------------------------------
@@ -398,13 +398,13 @@ Namespace Reporting
                         ' GLab is used from index 1 to NumGroups. GLab(0) supplies the shared
                         ' symbol size.
                         For groupIndex = 1 To plot.PD.NumGroups
-                           If plot.Legend.GLab(groupIndex).Show <> 0 Then
+                           If plot.Legend.GroupLabels(groupIndex).Show <> 0 Then
                               lastGroup = groupIndex
                            End If
                         Next
                         firstGroup = 0
                         For groupIndex = 1 To plot.PD.NumGroups
-                           If plot.Legend.GLab(groupIndex).Show <> 0 Then
+                           If plot.Legend.GroupLabels(groupIndex).Show <> 0 Then
                               firstGroup = groupIndex
                               Exit For
                            End If
@@ -412,7 +412,7 @@ Namespace Reporting
 
                         ' ShowSymbols 0 gives a line entry per group, and 1 adds the group's
                         ' symbol. Other values add no entries.
-                        Select Case plot.Legend.TLab(labelIndex).ShowSymbols
+                        Select Case plot.Legend.TextLabels(labelIndex).ShowSymbols
                            Case 0
                               'first entry for tlab without symbols for each glab
                               '-----------------------------------

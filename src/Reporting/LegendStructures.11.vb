@@ -55,7 +55,7 @@ Partial Module LegendStructures
                 Label2.Parse("")
                 Frame.Parse("")
                 FrameAddEnds.Active = 0
-                Fill.ParseFillFormat("")
+                Fill.Parse("")
                 GLabColorSource = 0
                 GLabWidthSource = 0
                 ' Upper bounds are inclusive, so 100 gives 101 group labels, and GroupOrder lists

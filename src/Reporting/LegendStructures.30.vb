@@ -194,7 +194,7 @@ Partial Module LegendStructures
                 Radius = 0
                 Text = ""
                 [Type] = 0
-                Fill.Deserialize("")
+                Fill.Parse("")
             Else
                 Ct = 0
                 Ct = Ct + 1

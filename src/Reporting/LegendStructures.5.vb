@@ -63,7 +63,7 @@ Partial Module LegendStructures
          If (P <= 3) Then
             Version = 0
             FillType = 0
-            Fill.Add("")
+            Fill.Parse("")
             Transparency = 0
             TransparencyType = 0
          Else

@@ -131,5 +131,25 @@ Partial Module LegendStructures
 
     End Structure
 
+
+    Partial Public Structure LineGroupsStructure
+        ''' <summary>The eight-argument form that many callers use under the name Configure.</summary>
+        Friend Sub Configure(ByVal NumType As ZENDEZO.Enums._ObjectNumType, ByVal FormatSource As ZENDEZO.Enums._ObjectFormatSource, ByVal DisplayOrientation As Integer, ByVal Option1 As Integer, ByVal Option2 As Integer, ByVal Option3 As Integer, ByVal Direction As Integer, ByVal Color As System.Drawing.Color)
+            ConfigureDetailed(NumType, FormatSource, DisplayOrientation, Option1, Option2, Option3, Direction, Color)
+        End Sub
+    End Structure
+
+    Partial Public Structure TickmarkStructure
+        ''' <summary>The five-argument form, without a fill source, that callers use under the name Configure.</summary>
+        Friend Sub Configure(ByVal Active As Integer, ByVal Width As Integer, ByVal Length As Integer, ByVal Position As Integer, ByVal TickColor As System.Drawing.Color)
+            ConfigureDefault(Active, Width, Length, Position, TickColor)
+        End Sub
+    End Structure
+
+
+    Partial Public Structure LabelSubstitutesType
+        Dim XC, YC, OtherC As Integer
+    End Structure
+
 End Module
 End Namespace
