@@ -498,7 +498,7 @@ Namespace Reporting
                             'prepare fill format
                             Shade = AxisHelper.SelectFillFormat(i, LNP.PlotLineShade)
                             'plot shading
-                            Call AxisHelper.MDrawShade(LNP.PlotLineShade.FillDirection, cnt, xx, yy, Shade, Meta, g)
+                            Call AxisHelper.FillToAxis(LNP.PlotLineShade.FillDirection, cnt, xx, yy, Shade, Meta, g)
                         End If
                     End With
                 Next i

@@ -51,7 +51,7 @@ Partial Module ChartPresets
                         ReDim Preserve lowerX(numLower)
                         ReDim Preserve lowerY(numLower)
                         fillFormat = AxisHelper.SelectFillFormat(groupIndex, plotLine.PlotLineShade)
-                        AxisHelper.ShadeBetweenLines(numUpper, numLower, upperX, upperY, lowerX, lowerY, fillFormat, meta, g)
+                        AxisHelper.FillBetweenCurves(numUpper, numLower, upperX, upperY, lowerX, lowerY, fillFormat, meta, g)
                     End If
                 End With
             Next
@@ -141,7 +141,7 @@ Partial Module ChartPresets
                         ReDim Preserve lowerX(numLower)
                         ReDim Preserve lowerY(numLower)
                         fillFormat = AxisHelper.SelectFillFormat(groupIndex, plotLine.PlotLineShade)
-                        AxisHelper.ShadeBetweenLines(numUpper, numLower, upperX, upperY, lowerX, lowerY, fillFormat, meta, g)
+                        AxisHelper.FillBetweenCurves(numUpper, numLower, upperX, upperY, lowerX, lowerY, fillFormat, meta, g)
                     End If
                 Next
                 If Not firstPass Then Exit Do

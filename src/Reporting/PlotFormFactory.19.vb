@@ -1500,7 +1500,7 @@ Namespace Reporting
                                     FillFormat.Transparency = PL.Line45FillTransparency
                                     FillFormat.TransparencyType = 0
 
-                                    AxisHelper.FillUnderCurve(CType(PL.Line45FillDirection, AxisSide), 2, StepX, StepY, FillFormat, PL.Meta, Gr)
+                                    AxisHelper.FillToAxis(CType(PL.Line45FillDirection, AxisSide), 2, StepX, StepY, FillFormat, PL.Meta, Gr)
 
                                     If Worker.CancellationPending Then Return
                                 End If
@@ -1888,7 +1888,7 @@ Namespace Reporting
                                             StepY(1) = Accum(Grp).PageWidth + Accum(Grp).PageHeight * StepX(1)
                                             StepY(2) = Accum(Grp).PageWidth + Accum(Grp).PageHeight * StepX(2)
 
-                                            AxisHelper.FillUnderCurve(CType(PL.RegFill.FillDirection, AxisSide), 2, StepX, StepY,
+                                            AxisHelper.FillToAxis(CType(PL.RegFill.FillDirection, AxisSide), 2, StepX, StepY,
                                                                       AxisHelper.SelectFillFormat(Grp, PL.RegFill, PL.RegLine.Line, PL.Symbols), PL.Meta, Gr)
                                         End If
                                     Next Grp
@@ -2069,7 +2069,7 @@ Namespace Reporting
                                 If PL.PolyFill.Active <> 0 Then
                                     With Curves.Runs(PL.Poly.ID)
                                         For Grp = 1 To .Level
-                                            AxisHelper.FillUnderCurve(CType(PL.PolyFill.FillDirection, AxisSide), .Entries(Grp).LineCount, .Entries(Grp).LineBaselines, .Entries(Grp).GlyphAdvances,
+                                            AxisHelper.FillToAxis(CType(PL.PolyFill.FillDirection, AxisSide), .Entries(Grp).LineCount, .Entries(Grp).LineBaselines, .Entries(Grp).GlyphAdvances,
                                                                       AxisHelper.SelectFillFormat(Grp, PL.PolyFill, PL.Poly.Line, PL.Symbols), PL.Meta, Gr)
                                         Next Grp
                                     End With
@@ -2092,7 +2092,7 @@ Namespace Reporting
                                 If PL.LoessFill.Active <> 0 Then
                                     With Curves.Runs(PL.Loess.ID)
                                         For Grp = 1 To .Level
-                                            AxisHelper.FillUnderCurve(CType(PL.LoessFill.FillDirection, AxisSide), .Entries(Grp).LineCount, .Entries(Grp).LineBaselines, .Entries(Grp).GlyphAdvances,
+                                            AxisHelper.FillToAxis(CType(PL.LoessFill.FillDirection, AxisSide), .Entries(Grp).LineCount, .Entries(Grp).LineBaselines, .Entries(Grp).GlyphAdvances,
                                                                       AxisHelper.SelectFillFormat(Grp, PL.LoessFill, PL.Loess.Line, PL.Symbols), PL.Meta, Gr)
                                         Next Grp
                                     End With
@@ -2115,7 +2115,7 @@ Namespace Reporting
                                 If PL.MedSmoothFill.Active <> 0 Then
                                     With Curves.Runs(PL.MedSmooth.ID)
                                         For Grp = 1 To .Level
-                                            AxisHelper.FillUnderCurve(CType(PL.MedSmoothFill.FillDirection, AxisSide), .Entries(Grp).LineCount, .Entries(Grp).LineBaselines, .Entries(Grp).GlyphAdvances,
+                                            AxisHelper.FillToAxis(CType(PL.MedSmoothFill.FillDirection, AxisSide), .Entries(Grp).LineCount, .Entries(Grp).LineBaselines, .Entries(Grp).GlyphAdvances,
                                                                       AxisHelper.SelectFillFormat(Grp, PL.MedSmoothFill, PL.MedSmooth.Line, PL.Symbols), PL.Meta, Gr)
                                         Next Grp
                                     End With
@@ -2138,7 +2138,7 @@ Namespace Reporting
                                 If PL.SplineFill.Active <> 0 Then
                                     With Curves.Runs(PL.Spline.ID)
                                         For Grp = 1 To .Level
-                                            AxisHelper.FillUnderCurve(CType(PL.SplineFill.FillDirection, AxisSide), .Entries(Grp).LineCount, .Entries(Grp).LineBaselines, .Entries(Grp).GlyphAdvances,
+                                            AxisHelper.FillToAxis(CType(PL.SplineFill.FillDirection, AxisSide), .Entries(Grp).LineCount, .Entries(Grp).LineBaselines, .Entries(Grp).GlyphAdvances,
                                                                       AxisHelper.SelectFillFormat(Grp, PL.SplineFill, PL.Spline.Line, PL.Symbols), PL.Meta, Gr)
                                         Next Grp
                                     End With
@@ -2210,7 +2210,7 @@ Namespace Reporting
                                                 Next k
 
                                                 If NumDum > 1 Then
-                                                    AxisHelper.FillUnderCurve(CType(PL.ConnFill.FillDirection, AxisSide), NumDum, XDum, YDum,
+                                                    AxisHelper.FillToAxis(CType(PL.ConnFill.FillDirection, AxisSide), NumDum, XDum, YDum,
                                                                               AxisHelper.SelectFillFormat(Grp, PL.ConnFill, PL.ConnLine.Line, PL.Symbols), PL.Meta, Gr)
                                                 End If
                                             Next Subj
@@ -2221,12 +2221,12 @@ Namespace Reporting
                                                 ' The BoxCox lambda fill always draws groups 1 and
                                                 ' 2.
                                                 For Grp = 1 To 2
-                                                    AxisHelper.FillUnderCurve(CType(PL.ConnFill.FillDirection, AxisSide), .Entries(Grp).LineCount, .Entries(Grp).LineBaselines, .Entries(Grp).GlyphAdvances,
+                                                    AxisHelper.FillToAxis(CType(PL.ConnFill.FillDirection, AxisSide), .Entries(Grp).LineCount, .Entries(Grp).LineBaselines, .Entries(Grp).GlyphAdvances,
                                                                               AxisHelper.SelectFillFormat(Grp, PL.ConnFill, PL.ConnLine.Line, PL.Symbols), PL.Meta, Gr)
                                                 Next Grp
                                             Else
                                                 For Grp = 1 To .Level
-                                                    AxisHelper.FillUnderCurve(CType(PL.ConnFill.FillDirection, AxisSide), .Entries(Grp).LineCount, .Entries(Grp).LineBaselines, .Entries(Grp).GlyphAdvances,
+                                                    AxisHelper.FillToAxis(CType(PL.ConnFill.FillDirection, AxisSide), .Entries(Grp).LineCount, .Entries(Grp).LineBaselines, .Entries(Grp).GlyphAdvances,
                                                                               AxisHelper.SelectFillFormat(Grp, PL.ConnFill, PL.ConnLine.Line, PL.Symbols), PL.Meta, Gr)
                                                 Next Grp
                                             End If

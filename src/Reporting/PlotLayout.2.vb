@@ -1245,7 +1245,7 @@ Partial Module PlotLayout
                                 FS4.FillType = 0
                                 FS4.Transparency = BA.Line45FillTransparency
                                 FS4.TransparencyType = 0
-                                AxisHelper.FillPlotFit(BA.Line45FillDirection, 2, Line45X, Line45Y, FS4, BA.Meta, g1)
+                                AxisHelper.FillToAxis(BA.Line45FillDirection, 2, Line45X, Line45Y, FS4, BA.Meta, g1)
                                 If Worker.CancellationPending Then Exit Sub
                             End If
 
@@ -1522,7 +1522,7 @@ Partial Module PlotLayout
                                 Py(2) = BAIn.SPL.Agr.LowLimit
                                 Py(3) = BAIn.SPL.Agr.UpLimit
                                 Py(4) = BAIn.SPL.Agr.UpLimit
-                                AxisHelper.PlotFill(4, Px, Py, AxisHelper.SelectFillFormat(1, BA.LimitsFill, BA.DiffLine.Line, BA.Symbols), BA.Meta, g1)
+                                AxisHelper.DrawPolygonSet(4, Px, Py, AxisHelper.SelectFillFormat(1, BA.LimitsFill, BA.DiffLine.Line, BA.Symbols), BA.Meta, g1)
                                 If Worker.CancellationPending Then Exit Sub
                             End If
 
@@ -1538,7 +1538,7 @@ Partial Module PlotLayout
                                 Py(2) = BAIn.SPL.Agr.DiffMeanLCL
                                 Py(3) = BAIn.SPL.Agr.DiffMeanUCL
                                 Py(4) = BAIn.SPL.Agr.DiffMeanUCL
-                                AxisHelper.PlotFill(4, Px, Py, AxisHelper.SelectFillFormat(1, BA.DiffCIFill, BA.DiffCILine.Line, BA.Symbols), BA.Meta, g1)
+                                AxisHelper.DrawPolygonSet(4, Px, Py, AxisHelper.SelectFillFormat(1, BA.DiffCIFill, BA.DiffCILine.Line, BA.Symbols), BA.Meta, g1)
                                 If Worker.CancellationPending Then Exit Sub
                             End If
 
@@ -1554,7 +1554,7 @@ Partial Module PlotLayout
                                 Py(2) = BAIn.SPL.Agr.LowLimitLCL
                                 Py(3) = BAIn.SPL.Agr.LowLimitUCL
                                 Py(4) = BAIn.SPL.Agr.LowLimitUCL
-                                AxisHelper.PlotFill(4, Px, Py, AxisHelper.SelectFillFormat(1, BA.LowerCIFill, BA.LowerCILine.Line, BA.Symbols), BA.Meta, g1)
+                                AxisHelper.DrawPolygonSet(4, Px, Py, AxisHelper.SelectFillFormat(1, BA.LowerCIFill, BA.LowerCILine.Line, BA.Symbols), BA.Meta, g1)
                                 If Worker.CancellationPending Then Exit Sub
                             End If
 
@@ -1571,7 +1571,7 @@ Partial Module PlotLayout
                                 Py(3) = BAIn.SPL.Agr.UpLimitUCL
                                 Py(4) = BAIn.SPL.Agr.UpLimitUCL
 
-                                AxisHelper.PlotFill(4, Px, Py, AxisHelper.SelectFillFormat(1, BA.UpperCIFill, BA.UpperCILine.Line, BA.Symbols), BA.Meta, g1)
+                                AxisHelper.DrawPolygonSet(4, Px, Py, AxisHelper.SelectFillFormat(1, BA.UpperCIFill, BA.UpperCILine.Line, BA.Symbols), BA.Meta, g1)
                                 If Worker.CancellationPending Then Exit Sub
                             End If
 
@@ -1587,7 +1587,7 @@ Partial Module PlotLayout
                                         ' PageWidth and slope PageHeight.
                                         Py(1) = GR(k).PageWidth + GR(k).PageHeight * Px(1)
                                         Py(2) = GR(k).PageWidth + GR(k).PageHeight * Px(2)
-                                        AxisHelper.FillPlotFit(BA.RegFill.FillDirection, 2, Px, Py, AxisHelper.SelectFillFormat(k, BA.RegFill, BA.RegLine.Line, BA.Symbols), BA.Meta, g1)
+                                        AxisHelper.FillToAxis(BA.RegFill.FillDirection, 2, Px, Py, AxisHelper.SelectFillFormat(k, BA.RegFill, BA.RegLine.Line, BA.Symbols), BA.Meta, g1)
                                     End If
                                 Next k
                                 If Worker.CancellationPending Then Exit Sub
@@ -1728,7 +1728,7 @@ Partial Module PlotLayout
                                 With Fits.Runs(BA.ProbEllipse.ID)
                                     For k = 1 To .Level
                                         If GR(k).ColumnCount >= 2 Then
-                                            AxisHelper.PlotFill(.Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances,
+                                            AxisHelper.DrawPolygonSet(.Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances,
                                                 AxisHelper.SelectFillFormat(k, BA.ProbEllipseFill, BA.ProbEllipse.Line, BA.Symbols), BA.Meta, g1)
                                         End If
                                     Next k
@@ -1770,7 +1770,7 @@ Partial Module PlotLayout
                             If BA.PolyFill.Active Then
                                 With Fits.Runs(BA.Poly.ID)
                                     For k = 1 To .Level
-                                        AxisHelper.FillPlotFit(BA.PolyFill.FillDirection, .Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances, AxisHelper.SelectFillFormat(k, BA.PolyFill, BA.Poly.Line, BA.Symbols), BA.Meta, g1)
+                                        AxisHelper.FillToAxis(BA.PolyFill.FillDirection, .Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances, AxisHelper.SelectFillFormat(k, BA.PolyFill, BA.Poly.Line, BA.Symbols), BA.Meta, g1)
                                     Next k
                                 End With
                                 If Worker.CancellationPending Then Exit Sub
@@ -1790,7 +1790,7 @@ Partial Module PlotLayout
                             If BA.LoessFill.Active Then
                                 With Fits.Runs(BA.Loess.ID)
                                     For k = 1 To .Level
-                                        AxisHelper.FillPlotFit(BA.LoessFill.FillDirection,
+                                        AxisHelper.FillToAxis(BA.LoessFill.FillDirection,
                                           .Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances,
                                           AxisHelper.SelectFillFormat(k, BA.LoessFill, BA.Loess.Line, BA.Symbols), BA.Meta, g1)
                                     Next k
@@ -1812,7 +1812,7 @@ Partial Module PlotLayout
                             If BA.MedSmoothFill.Active Then
                                 With Fits.Runs(BA.MedSmooth.ID)
                                     For k = 1 To .Level
-                                        AxisHelper.FillPlotFit(BA.MedSmoothFill.FillDirection, .Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances, AxisHelper.SelectFillFormat(k, BA.MedSmoothFill, BA.MedSmooth.Line, BA.Symbols), BA.Meta, g1)
+                                        AxisHelper.FillToAxis(BA.MedSmoothFill.FillDirection, .Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances, AxisHelper.SelectFillFormat(k, BA.MedSmoothFill, BA.MedSmooth.Line, BA.Symbols), BA.Meta, g1)
                                     Next k
                                 End With
                                 If Worker.CancellationPending Then Exit Sub
@@ -1832,7 +1832,7 @@ Partial Module PlotLayout
                             If BA.SplineFill.Active Then
                                 With Fits.Runs(BA.Spline.ID)
                                     For k = 1 To .Level
-                                        AxisHelper.FillPlotFit(BA.SplineFill.FillDirection, .Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances, AxisHelper.SelectFillFormat(k, BA.SplineFill, BA.Spline.Line, BA.Symbols), BA.Meta, g1)
+                                        AxisHelper.FillToAxis(BA.SplineFill.FillDirection, .Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances, AxisHelper.SelectFillFormat(k, BA.SplineFill, BA.Spline.Line, BA.Symbols), BA.Meta, g1)
                                     Next k
                                 End With
                                 If Worker.CancellationPending Then Exit Sub
@@ -1890,14 +1890,14 @@ Partial Module PlotLayout
                                                 End If
                                             Next yL
                                             If LF0 > 1 Then
-                                                AxisHelper.FillPlotFit(BA.ConnFill.FillDirection, LF0, LFillXY, LFillXY2, AxisHelper.SelectFillFormat(iA, BA.ConnFill, BA.ConnLine.Line, BA.Symbols), BA.Meta, g1)
+                                                AxisHelper.FillToAxis(BA.ConnFill.FillDirection, LF0, LFillXY, LFillXY2, AxisHelper.SelectFillFormat(iA, BA.ConnFill, BA.ConnLine.Line, BA.Symbols), BA.Meta, g1)
                                             End If
                                         Next bF
                                     Next iA
                                 Else
                                     With Fits.Runs(BA.ConnLine.ID)
                                         For [iS] = 1 To .Level
-                                            AxisHelper.FillPlotFit(BA.ConnFill.FillDirection, .Entries([iS]).LineCount, .Entries([iS]).LineBaselines, .Entries([iS]).GlyphAdvances, AxisHelper.SelectFillFormat([iS], BA.ConnFill, BA.ConnLine.Line, BA.Symbols), BA.Meta, g1)
+                                            AxisHelper.FillToAxis(BA.ConnFill.FillDirection, .Entries([iS]).LineCount, .Entries([iS]).LineBaselines, .Entries([iS]).GlyphAdvances, AxisHelper.SelectFillFormat([iS], BA.ConnFill, BA.ConnLine.Line, BA.Symbols), BA.Meta, g1)
                                         Next [iS]
                                     End With
                                 End If

@@ -946,7 +946,7 @@ Namespace Reporting
                                 lineY(1) = lineX(1) : lineY(2) = lineX(2)
                                 fillFormat.Fill = CType(plot.Line45Fill.Clone(), LegendStructures.FillStructure) : fillFormat.FillType = 0
                                 fillFormat.Transparency = plot.Line45FillTransparency : fillFormat.TransparencyType = 0
-                                AxisHelper.FillLine(CType(plot.Line45FillDirection, ZENDEZO.Enums.AxisSide), 2, lineX, lineY, fillFormat, plot.Meta, gr)
+                                AxisHelper.FillToAxis(CType(plot.Line45FillDirection, ZENDEZO.Enums.AxisSide), 2, lineX, lineY, fillFormat, plot.Meta, gr)
                                 If worker.CancellationPending Then Exit Sub
                             Case 21
                                 If plot.Line45.Active = 0 Then Continue For
@@ -1116,7 +1116,7 @@ Namespace Reporting
                                         ' the line runs from 2 to 7. Only groups with at least two
                                         ' points are filled.
                                         lineY(1) = groupStats(k).PageWidth + groupStats(k).PageHeight * lineX(1) : lineY(2) = groupStats(k).PageWidth + groupStats(k).PageHeight * lineX(2)
-                                        AxisHelper.FillLine(CType(plot.RegFill.FillDirection, ZENDEZO.Enums.AxisSide), 2, lineX, lineY, AxisHelper.SelectFillFormat(k, plot.RegFill, plot.RegLine.Line, plot.Symbols), plot.Meta, gr)
+                                        AxisHelper.FillToAxis(CType(plot.RegFill.FillDirection, ZENDEZO.Enums.AxisSide), 2, lineX, lineY, AxisHelper.SelectFillFormat(k, plot.RegFill, plot.RegLine.Line, plot.Symbols), plot.Meta, gr)
                                     End If
                                 Next
                                 If worker.CancellationPending Then Exit Sub
@@ -1129,7 +1129,7 @@ Namespace Reporting
                                         ' The Deming fill uses the Deming intercept and slope in
                                         ' the same way.
                                         lineY(1) = groupStats(k).ParagraphSpacing + groupStats(k).IndentWidth * lineX(1) : lineY(2) = groupStats(k).ParagraphSpacing + groupStats(k).IndentWidth * lineX(2)
-                                        AxisHelper.FillLine(CType(plot.DemingRegFill.FillDirection, ZENDEZO.Enums.AxisSide), 2, lineX, lineY, AxisHelper.SelectFillFormat(k, plot.DemingRegFill, plot.DemingRegLine.Line, plot.Symbols), plot.Meta, gr)
+                                        AxisHelper.FillToAxis(CType(plot.DemingRegFill.FillDirection, ZENDEZO.Enums.AxisSide), 2, lineX, lineY, AxisHelper.SelectFillFormat(k, plot.DemingRegFill, plot.DemingRegLine.Line, plot.Symbols), plot.Meta, gr)
                                     End If
                                 Next
                                 If worker.CancellationPending Then Exit Sub
@@ -1283,7 +1283,7 @@ Namespace Reporting
                                 If plot.PolyFill.Active = 0 Then Continue For
                                 With curves.Runs(plot.Poly.ID)
                                     For k As Integer = 1 To .Level
-                                        AxisHelper.FillLine(CType(plot.PolyFill.FillDirection, ZENDEZO.Enums.AxisSide), .Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances, AxisHelper.SelectFillFormat(k, plot.PolyFill, plot.Poly.Line, plot.Symbols), plot.Meta, gr)
+                                        AxisHelper.FillToAxis(CType(plot.PolyFill.FillDirection, ZENDEZO.Enums.AxisSide), .Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances, AxisHelper.SelectFillFormat(k, plot.PolyFill, plot.Poly.Line, plot.Symbols), plot.Meta, gr)
                                     Next
                                 End With
                                 If worker.CancellationPending Then Exit Sub
@@ -1299,7 +1299,7 @@ Namespace Reporting
                                 If plot.LoessFill.Active = 0 Then Continue For
                                 With curves.Runs(plot.Loess.ID)
                                     For k As Integer = 1 To .Level
-                                        AxisHelper.FillLine(CType(plot.LoessFill.FillDirection, ZENDEZO.Enums.AxisSide), .Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances, AxisHelper.SelectFillFormat(k, plot.LoessFill, plot.Loess.Line, plot.Symbols), plot.Meta, gr)
+                                        AxisHelper.FillToAxis(CType(plot.LoessFill.FillDirection, ZENDEZO.Enums.AxisSide), .Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances, AxisHelper.SelectFillFormat(k, plot.LoessFill, plot.Loess.Line, plot.Symbols), plot.Meta, gr)
                                     Next
                                 End With
                                 If worker.CancellationPending Then Exit Sub
@@ -1315,7 +1315,7 @@ Namespace Reporting
                                 If plot.MedSmoothFill.Active = 0 Then Continue For
                                 With curves.Runs(plot.MedSmooth.ID)
                                     For k As Integer = 1 To .Level
-                                        AxisHelper.FillLine(CType(plot.MedSmoothFill.FillDirection, ZENDEZO.Enums.AxisSide), .Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances, AxisHelper.SelectFillFormat(k, plot.MedSmoothFill, plot.MedSmooth.Line, plot.Symbols), plot.Meta, gr)
+                                        AxisHelper.FillToAxis(CType(plot.MedSmoothFill.FillDirection, ZENDEZO.Enums.AxisSide), .Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances, AxisHelper.SelectFillFormat(k, plot.MedSmoothFill, plot.MedSmooth.Line, plot.Symbols), plot.Meta, gr)
                                     Next
                                 End With
                                 If worker.CancellationPending Then Exit Sub
@@ -1331,7 +1331,7 @@ Namespace Reporting
                                 If plot.SplineFill.Active = 0 Then Continue For
                                 With curves.Runs(plot.Spline.ID)
                                     For k As Integer = 1 To .Level
-                                        AxisHelper.FillLine(CType(plot.SplineFill.FillDirection, ZENDEZO.Enums.AxisSide), .Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances, AxisHelper.SelectFillFormat(k, plot.SplineFill, plot.Spline.Line, plot.Symbols), plot.Meta, gr)
+                                        AxisHelper.FillToAxis(CType(plot.SplineFill.FillDirection, ZENDEZO.Enums.AxisSide), .Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances, AxisHelper.SelectFillFormat(k, plot.SplineFill, plot.Spline.Line, plot.Symbols), plot.Meta, gr)
                                     Next
                                 End With
                                 If worker.CancellationPending Then Exit Sub
@@ -1381,14 +1381,14 @@ Namespace Reporting
                                                 End With
                                             Next
                                             If subjectPoints > 1 Then
-                                                AxisHelper.FillLine(CType(plot.ConnFill.FillDirection, ZENDEZO.Enums.AxisSide), subjectPoints, subjectX, subjectY, AxisHelper.SelectFillFormat(k, plot.ConnFill, plot.ConnLine.Line, plot.Symbols), plot.Meta, gr)
+                                                AxisHelper.FillToAxis(CType(plot.ConnFill.FillDirection, ZENDEZO.Enums.AxisSide), subjectPoints, subjectX, subjectY, AxisHelper.SelectFillFormat(k, plot.ConnFill, plot.ConnLine.Line, plot.Symbols), plot.Meta, gr)
                                             End If
                                         Next
                                     Next
                                 Else
                                     With curves.Runs(plot.ConnLine.ID)
                                         For k As Integer = 1 To .Level
-                                            AxisHelper.FillLine(CType(plot.ConnFill.FillDirection, ZENDEZO.Enums.AxisSide), .Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances, AxisHelper.SelectFillFormat(k, plot.ConnFill, plot.ConnLine.Line, plot.Symbols), plot.Meta, gr)
+                                            AxisHelper.FillToAxis(CType(plot.ConnFill.FillDirection, ZENDEZO.Enums.AxisSide), .Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances, AxisHelper.SelectFillFormat(k, plot.ConnFill, plot.ConnLine.Line, plot.Symbols), plot.Meta, gr)
                                         Next
                                     End With
                                 End If

@@ -110,109 +110,109 @@ Partial Public NotInheritable Class BarChart3DFrm
             Case GetButtonNC5().Name
                 ActiveTopicId = 1
                 r = GetButtonNC5()
-                AxisHelper.TextLineFormUsed(r, Chart.Labs.Title1(3), StringTable.ReadString(48287), FormType)
+                AxisHelper.EditTextFormat(r, Chart.Labs.Title1(3), StringTable.ReadString(48287), FormType)
                 SetButtonNC5(CType(r, ButtonNC))
 
             Case GetButtonNC7().Name
                 ActiveTopicId = 2
                 r = GetButtonNC7()
-                AxisHelper.TextLineFormUsed(r, Chart.Labs.Title2(3), StringTable.ReadString(48354), FormType)
+                AxisHelper.EditTextFormat(r, Chart.Labs.Title2(3), StringTable.ReadString(48354), FormType)
                 SetButtonNC7(CType(r, ButtonNC))
 
             Case get_OkButton().Name
                 ActiveTopicId = 3
                 r = get_OkButton()
-                AxisHelper.TextLineFormUsed(r, Chart.Labs.Title1(2), StringTable.ReadString(48421), FormType)
+                AxisHelper.EditTextFormat(r, Chart.Labs.Title1(2), StringTable.ReadString(48421), FormType)
                 set_OkButton(CType(r, ButtonNC))
 
             Case GetButtonNC6().Name
                 ActiveTopicId = 4
                 r = GetButtonNC6()
-                AxisHelper.TextLineFormUsed(r, Chart.Labs.Title2(2), StringTable.ReadString(48494), FormType)
+                AxisHelper.EditTextFormat(r, Chart.Labs.Title2(2), StringTable.ReadString(48494), FormType)
                 SetButtonNC6(CType(r, ButtonNC))
 
             Case GetButton52().Name
                 ActiveTopicId = 9
                 r = GetButton52()
-                AxisHelper.TextLineFormUsed(r, Chart.Legend.Label, StringTable.ReadString(48847), FormType)
+                AxisHelper.EditTextFormat(r, Chart.Legend.Label, StringTable.ReadString(48847), FormType)
                 SetButton5(CType(r, ButtonNC))
 
             Case GetButton7().Name
                 ActiveTopicId = 34
                 r = GetButton7()
-                AxisHelper.TextLineFormUsed(r, Chart.Legend.Label2, StringTable.ReadString(48910), FormType)
+                AxisHelper.EditTextFormat(r, Chart.Legend.Label2, StringTable.ReadString(48910), FormType)
                 SetButton7(CType(r, ButtonNC))
 
             Case GetPreviewButton().Name
                 ActiveTopicId = 10
                 r = GetPreviewButton()
-                AxisHelper.TextLineFormUsed(r, Chart.Axis(0).Ref.Label, StringTable.ReadString(76971), FormType)
+                AxisHelper.EditTextFormat(r, Chart.Axis(0).Ref.Label, StringTable.ReadString(76971), FormType)
                 SetPreviewButton(CType(r, ButtonNC))
 
             Case GetButton32().Name
                 ActiveTopicId = 61
                 r = GetButton32()
-                AxisHelper.TextLineFormUsed(r, Chart.DataLabel, StringTable.ReadString(52164), FormType)
+                AxisHelper.EditTextFormat(r, Chart.DataLabel, StringTable.ReadString(52164), FormType)
                 SetButton3(CType(r, ButtonNC))
 
             Case GetCloseButton().Name
                 ActiveTopicId = 11
                 r = GetCloseButton()
-                AxisHelper.TextLineFormUsed(r, Chart.Axis(1).Ref.Label, StringTable.ReadString(77082), FormType)
+                AxisHelper.EditTextFormat(r, Chart.Axis(1).Ref.Label, StringTable.ReadString(77082), FormType)
                 SetCloseButton(CType(r, ButtonNC))
 
             Case GetButton42().Name
                 ActiveTopicId = 12
                 r = GetButton42()
-                AxisHelper.TextLineFormUsed(r, Chart.Axis(3).Ref.Label, StringTable.ReadString(76720) & LabelTexts(7) & StringTable.ReadString(77191), FormType)
+                AxisHelper.EditTextFormat(r, Chart.Axis(3).Ref.Label, StringTable.ReadString(76720) & LabelTexts(7) & StringTable.ReadString(77191), FormType)
                 SetButton42(CType(r, ButtonNC))
 
             Case GetButton62().Name
                 ActiveTopicId = 13
                 r = GetButton62()
-                AxisHelper.TextLineFormUsed(r, Chart.Axis(2).Ref.Label, StringTable.ReadString(76731) & LabelTexts(7) & StringTable.ReadString(77191), FormType)
+                AxisHelper.EditTextFormat(r, Chart.Axis(2).Ref.Label, StringTable.ReadString(76731) & LabelTexts(7) & StringTable.ReadString(77191), FormType)
                 SetButton6(CType(r, ButtonNC))
 
             Case GetSlot42().Name
                 ActiveTopicId = 60
                 r = GetSlot42()
-                AxisHelper.TextLineFormUsed(r, Chart.Axis(4).Ref.Label, StringTable.ReadString(76731) & LabelTexts(8) & StringTable.ReadString(77191), FormType)
+                AxisHelper.EditTextFormat(r, Chart.Axis(4).Ref.Label, StringTable.ReadString(76731) & LabelTexts(8) & StringTable.ReadString(77191), FormType)
                 SetSlot42(CType(r, ButtonNC))
 
             Case GetButton04().Name
                 ActiveTopicId = 14
                 r = GetButton04()
-                AxisHelper.TextLineFormUsed(r, Chart.Axis(0).Label, StringTable.ReadString(77258), FormType)
+                AxisHelper.EditTextFormat(r, Chart.Axis(0).Label, StringTable.ReadString(77258), FormType)
                 SetButton04(CType(r, ButtonNC))
 
             Case GetButton02().Name
                 ActiveTopicId = 15
                 r = GetButton02()
-                AxisHelper.TextLineFormUsed(r, Chart.Axis(1).Label, StringTable.ReadString(77359), FormType)
+                AxisHelper.EditTextFormat(r, Chart.Axis(1).Label, StringTable.ReadString(77359), FormType)
                 SetButton02(CType(r, ButtonNC))
 
             Case GetButton08().Name
                 ActiveTopicId = 16
                 r = GetButton08()
-                AxisHelper.TextLineFormUsed(r, Chart.Axis(3).Label, StringTable.ReadString(76720) & LabelTexts(7) & StringTable.ReadString(49767), FormType)
+                AxisHelper.EditTextFormat(r, Chart.Axis(3).Label, StringTable.ReadString(76720) & LabelTexts(7) & StringTable.ReadString(49767), FormType)
                 SetButton08(CType(r, ButtonNC))
 
             Case GetButton06().Name
                 ActiveTopicId = 17
                 r = GetButton06()
-                AxisHelper.TextLineFormUsed(r, Chart.Axis(2).Label, StringTable.ReadString(76731) & LabelTexts(7) & StringTable.ReadString(49767), FormType)
+                AxisHelper.EditTextFormat(r, Chart.Axis(2).Label, StringTable.ReadString(76731) & LabelTexts(7) & StringTable.ReadString(49767), FormType)
                 SetButton06(CType(r, ButtonNC))
 
             Case GetButton2().Name
                 ActiveTopicId = 18
                 r = GetButton2()
-                AxisHelper.TextLineFormUsed(r, Chart.Axis(4).Label, StringTable.ReadString(76731) & LabelTexts(8) & StringTable.ReadString(49767), FormType)
+                AxisHelper.EditTextFormat(r, Chart.Axis(4).Label, StringTable.ReadString(76731) & LabelTexts(8) & StringTable.ReadString(49767), FormType)
                 SetButton23(CType(r, ButtonNC))
 
             Case GetBtnGLabelFont().Name
                 ActiveTopicId = 19
                 r = GetBtnGLabelFont()
-                AxisHelper.TextLineFormUsed(r, Chart.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), FormType)
+                AxisHelper.EditTextFormat(r, Chart.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), FormType)
                 SetBtnGLabelFont(CType(r, ButtonNC))
 
             Case GetBtnGLabelFontI().Name
@@ -222,7 +222,7 @@ Partial Public NotInheritable Class BarChart3DFrm
                 ' goes into the dialog caption.
                 i = Chart.Legend.GroupOrder(GetListBoxGroupLegend().SelectedIndex + 1)
                 r = GetBtnGLabelFontI()
-                AxisHelper.TextLineFormUsed(r, Chart.Legend.GroupLabels(i).TxT, StringTable.ReadString(49713) & i.ToString() & StringTable.ReadString(49767), FormType)
+                AxisHelper.EditTextFormat(r, Chart.Legend.GroupLabels(i).TxT, StringTable.ReadString(49713) & i.ToString() & StringTable.ReadString(49767), FormType)
                 SetBtnGLabelFontI(CType(r, ButtonNC))
 
             Case GetFontButton().Name

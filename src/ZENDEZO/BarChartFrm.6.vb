@@ -122,40 +122,40 @@ Partial Public NotInheritable Class BarChartFrm
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48244), Chart.Legend.Label2, FormType)
                 Case OkButton.Name
                     _pendingChangeCount = 1
-                    AxisHelper.EditTextLineWithButton(OkButton, Chart.Labs.Title1(2), StringTable.ReadString(48287), FormType)
+                    AxisHelper.EditTextFormat(OkButton, Chart.Labs.Title1(2), StringTable.ReadString(48287), FormType)
                 Case Button2.Name
                     _pendingChangeCount = 2
-                    AxisHelper.EditTextLineWithButton(Button2, Chart.Labs.Title2(2), StringTable.ReadString(48354), FormType)
+                    AxisHelper.EditTextFormat(Button2, Chart.Labs.Title2(2), StringTable.ReadString(48354), FormType)
                 Case Button32.Name
                     _pendingChangeCount = 3
-                    AxisHelper.EditTextLineWithButton(Button32, Chart.Labs.Title1(3), StringTable.ReadString(48421), FormType)
+                    AxisHelper.EditTextFormat(Button32, Chart.Labs.Title1(3), StringTable.ReadString(48421), FormType)
                 Case Button1.Name
                     _pendingChangeCount = 4
-                    AxisHelper.EditTextLineWithButton(Button1, Chart.Labs.Title2(3), StringTable.ReadString(48494), FormType)
+                    AxisHelper.EditTextFormat(Button1, Chart.Labs.Title2(3), StringTable.ReadString(48494), FormType)
                 Case ButtonSlot7.Name
                     _pendingChangeCount = 5
-                    AxisHelper.EditTextLineWithButton(ButtonSlot7, Chart.Labs.Title1(0), StringTable.ReadString(48567), FormType)
+                    AxisHelper.EditTextFormat(ButtonSlot7, Chart.Labs.Title1(0), StringTable.ReadString(48567), FormType)
                 Case ButtonSlot5.Name
                     _pendingChangeCount = 6
-                    AxisHelper.EditTextLineWithButton(ButtonSlot5, Chart.Labs.Title2(0), StringTable.ReadString(48636), FormType)
+                    AxisHelper.EditTextFormat(ButtonSlot5, Chart.Labs.Title2(0), StringTable.ReadString(48636), FormType)
                 Case ButtonSlot3.Name
                     _pendingChangeCount = 7
-                    AxisHelper.EditTextLineWithButton(ButtonSlot3, Chart.Labs.Title1(1), StringTable.ReadString(48705), FormType)
+                    AxisHelper.EditTextFormat(ButtonSlot3, Chart.Labs.Title1(1), StringTable.ReadString(48705), FormType)
                 Case ButtonSlot1.Name
                     _pendingChangeCount = 8
-                    AxisHelper.EditTextLineWithButton(ButtonSlot1, Chart.Labs.Title2(1), StringTable.ReadString(48776), FormType)
+                    AxisHelper.EditTextFormat(ButtonSlot1, Chart.Labs.Title2(1), StringTable.ReadString(48776), FormType)
                 Case CancelButton.Name
                     _pendingChangeCount = 9
-                    AxisHelper.EditTextLineWithButton(CancelButton, Chart.Legend.Label, StringTable.ReadString(48847), FormType)
+                    AxisHelper.EditTextFormat(CancelButton, Chart.Legend.Label, StringTable.ReadString(48847), FormType)
                 Case Button0802.Name
                     _pendingChangeCount = 34
-                    AxisHelper.EditTextLineWithButton(Button0802, Chart.Legend.Label2, StringTable.ReadString(48910), FormType)
+                    AxisHelper.EditTextFormat(Button0802, Chart.Legend.Label2, StringTable.ReadString(48910), FormType)
                 Case ButtonControl60.Name
                     _pendingChangeCount = 10
-                    AxisHelper.EditTextLineWithButton(ButtonControl60, Chart.Axis(0).Ref.Label, StringTable.ReadString(48973), FormType)
+                    AxisHelper.EditTextFormat(ButtonControl60, Chart.Axis(0).Ref.Label, StringTable.ReadString(48973), FormType)
                 Case ButtonNC4.Name
                     _pendingChangeCount = 61
-                    AxisHelper.EditTextLineWithButton(ButtonNC4, Chart.DataLabel, StringTable.ReadString(52164), FormType)
+                    AxisHelper.EditTextFormat(ButtonNC4, Chart.DataLabel, StringTable.ReadString(52164), FormType)
                 Case ButtonNC3.Name
                     _pendingChangeCount = 62
                     If Chart.PD.Orientation = 0 Then
@@ -166,28 +166,28 @@ Partial Public NotInheritable Class BarChartFrm
                     AxisHelper.EditTextLine(0, dataLabelPos, StringTable.ReadString(52229), Chart.DataLabel, FormType)
                 Case ButtonControl72.Name
                     _pendingChangeCount = 11
-                    AxisHelper.EditTextLineWithButton(ButtonControl72, Chart.Axis(1).Ref.Label, StringTable.ReadString(49048), FormType)
+                    AxisHelper.EditTextFormat(ButtonControl72, Chart.Axis(1).Ref.Label, StringTable.ReadString(49048), FormType)
                 Case ButtonControl96.Name
                     _pendingChangeCount = 12
-                    AxisHelper.EditTextLineWithButton(ButtonControl96, Chart.Axis(2).Ref.Label, StringTable.ReadString(49125), FormType)
+                    AxisHelper.EditTextFormat(ButtonControl96, Chart.Axis(2).Ref.Label, StringTable.ReadString(49125), FormType)
                 Case ButtonControl104.Name
                     _pendingChangeCount = 13
-                    AxisHelper.EditTextLineWithButton(ButtonControl104, Chart.Axis(3).Ref.Label, StringTable.ReadString(49198), FormType)
+                    AxisHelper.EditTextFormat(ButtonControl104, Chart.Axis(3).Ref.Label, StringTable.ReadString(49198), FormType)
                 Case Button4.Name
                     _pendingChangeCount = 14
-                    AxisHelper.EditTextLineWithButton(Button4, Chart.Axis(0).Label, StringTable.ReadString(87381), FormType)
+                    AxisHelper.EditTextFormat(Button4, Chart.Axis(0).Label, StringTable.ReadString(87381), FormType)
                 Case Button162.Name
                     _pendingChangeCount = 15
-                    AxisHelper.EditTextLineWithButton(Button162, Chart.Axis(1).Label, StringTable.ReadString(87488), FormType)
+                    AxisHelper.EditTextFormat(Button162, Chart.Axis(1).Label, StringTable.ReadString(87488), FormType)
                 Case Button5.Name
                     _pendingChangeCount = 16
-                    AxisHelper.EditTextLineWithButton(Button5, Chart.Axis(2).Label, StringTable.ReadString(87595), FormType)
+                    AxisHelper.EditTextFormat(Button5, Chart.Axis(2).Label, StringTable.ReadString(87595), FormType)
                 Case Button14.Name
                     _pendingChangeCount = 17
-                    AxisHelper.EditTextLineWithButton(Button14, Chart.Axis(3).Label, StringTable.ReadString(87698), FormType)
+                    AxisHelper.EditTextFormat(Button14, Chart.Axis(3).Label, StringTable.ReadString(87698), FormType)
                 Case Button52.Name
                     _pendingChangeCount = 18
-                    AxisHelper.EditTextLineWithButton(Button52, Chart.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), FormType)
+                    AxisHelper.EditTextFormat(Button52, Chart.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), FormType)
                 Case Button72.Name
                     _pendingChangeCount = 19
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), Chart.Legend.GroupLabels(0).TxT, FormType)
@@ -203,16 +203,16 @@ Partial Public NotInheritable Class BarChartFrm
                 Case Button15.Name
                     _pendingChangeCount = 21
                     glabIndex2 = Chart.Legend.GroupOrder(CheckedListBox094.SelectedIndex + 1)
-                    AxisHelper.EditTextLineWithButton(Button15, Chart.Legend.GroupLabels(glabIndex2).TxT, StringTable.ReadString(49713) & glabIndex2.ToString() & StringTable.ReadString(49767), FormType)
+                    AxisHelper.EditTextFormat(Button15, Chart.Legend.GroupLabels(glabIndex2).TxT, StringTable.ReadString(49713) & glabIndex2.ToString() & StringTable.ReadString(49767), FormType)
                 Case Button172.Name
                     _pendingChangeCount = 26
-                    AxisHelper.EditTextLineWithButton(Button172, Chart.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), FormType)
+                    AxisHelper.EditTextFormat(Button172, Chart.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), FormType)
                 Case ButtonNC11.Name
                     _pendingChangeCount = 27
                     ' _vLabIndexes maps the list position to a VLab index, as GroupOrder does for
                     ' groups.
                     vlabIndex1 = _vLabIndexes(CheckedListBox092.SelectedIndex + 1)
-                    AxisHelper.EditTextLineWithButton(ButtonNC11, Chart.Legend.ValueLabels2(vlabIndex1).TxT, StringTable.ReadString(50023) & vlabIndex1.ToString() & StringTable.ReadString(49767), FormType)
+                    AxisHelper.EditTextFormat(ButtonNC11, Chart.Legend.ValueLabels2(vlabIndex1).TxT, StringTable.ReadString(50023) & vlabIndex1.ToString() & StringTable.ReadString(49767), FormType)
                 Case Button16.Name
                     _pendingChangeCount = 28
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), Chart.Legend.ValueLabels2(0).TxT, FormType)
@@ -222,12 +222,12 @@ Partial Public NotInheritable Class BarChartFrm
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & vlabIndex2.ToString() & StringTable.ReadString(49740), Chart.Legend.ValueLabels2(vlabIndex2).TxT, FormType)
                 Case Button23.Name
                     _pendingChangeCount = 30
-                    AxisHelper.EditTextLineWithButton(Button23, Chart.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), FormType)
+                    AxisHelper.EditTextFormat(Button23, Chart.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), FormType)
                 Case ButtonNC15.Name
                     _pendingChangeCount = 31
                     ' _indexMapC maps the list position to an SLab index.
                     slabIndex1 = _indexMapC(CheckedListControl28.SelectedIndex + 1)
-                    AxisHelper.EditTextLineWithButton(ButtonNC15, Chart.Legend.SymbolLabels(slabIndex1).TxT, StringTable.ReadString(50216) & slabIndex1.ToString() & StringTable.ReadString(49767), FormType)
+                    AxisHelper.EditTextFormat(ButtonNC15, Chart.Legend.SymbolLabels(slabIndex1).TxT, StringTable.ReadString(50216) & slabIndex1.ToString() & StringTable.ReadString(49767), FormType)
                 Case Button222.Name
                     _pendingChangeCount = 32
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), Chart.Legend.SymbolLabels(0).TxT, FormType)
@@ -238,7 +238,7 @@ Partial Public NotInheritable Class BarChartFrm
                 Case ButtonNc6b.Name
                     _pendingChangeCount = 35
                     glabIndex3 = Chart.Legend.GroupOrder(CheckedListBox094.SelectedIndex + 1)
-                    AxisHelper.EditTextLineWithButton(ButtonNc6b, Chart.Legend.GroupLabels(glabIndex3).Title, StringTable.ReadString(50322), FormType)
+                    AxisHelper.EditTextFormat(ButtonNc6b, Chart.Legend.GroupLabels(glabIndex3).Title, StringTable.ReadString(50322), FormType)
                 Case ButtonNc4b.Name
                     _pendingChangeCount = 36
                     glabIndex4 = Chart.Legend.GroupOrder(CheckedListBox094.SelectedIndex + 1)
@@ -246,7 +246,7 @@ Partial Public NotInheritable Class BarChartFrm
                 Case ButtonNC13.Name
                     _pendingChangeCount = 39
                     vlabIndex3 = _vLabIndexes(CheckedListBox092.SelectedIndex + 1)
-                    AxisHelper.EditTextLineWithButton(ButtonNC13, Chart.Legend.ValueLabels2(vlabIndex3).Title, StringTable.ReadString(50526), FormType)
+                    AxisHelper.EditTextFormat(ButtonNC13, Chart.Legend.ValueLabels2(vlabIndex3).Title, StringTable.ReadString(50526), FormType)
                 Case ButtonNC12.Name
                     _pendingChangeCount = 40
                     vlabIndex4 = _vLabIndexes(CheckedListBox092.SelectedIndex + 1)
@@ -254,7 +254,7 @@ Partial Public NotInheritable Class BarChartFrm
                 Case ButtonControl2.Name
                     _pendingChangeCount = 41
                     slabIndex3 = _indexMapC(CheckedListControl28.SelectedIndex + 1)
-                    AxisHelper.EditTextLineWithButton(ButtonControl2, Chart.Legend.SymbolLabels(slabIndex3).Title, StringTable.ReadString(50526), FormType)
+                    AxisHelper.EditTextFormat(ButtonControl2, Chart.Legend.SymbolLabels(slabIndex3).Title, StringTable.ReadString(50526), FormType)
                 Case ButtonNC16.Name
                     _pendingChangeCount = 42
                     slabIndex4 = _indexMapC(CheckedListControl28.SelectedIndex + 1)
@@ -300,7 +300,7 @@ Partial Public NotInheritable Class BarChartFrm
                     PlotFormFactory.ShowAxisExtendDialog(Chart.Meta, StringTable.ReadString(51528), FormType)
                 Case Button3.Name
                     _pendingChangeCount = 321
-                    AxisHelper.EditTextLineWithButton(Button3, Chart.Labs.Comments(CheckedListBox102.SelectedIndex + 1), StringTable.ReadString(51897), FormType)
+                    AxisHelper.EditTextFormat(Button3, Chart.Labs.Comments(CheckedListBox102.SelectedIndex + 1), StringTable.ReadString(51897), FormType)
                 Case ButtonNC2.Name
                     ' The fill caption depends on whether bars or dots are drawn.
                     _pendingChangeCount = 561

@@ -113,97 +113,97 @@ Partial Class ContourPlotFrm
             Case get_Button02().Name
                 OperationCode = 1
                 cbutton2 = get_Button02()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Labs.Title1(2), StringTable.ReadString(48287), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Labs.Title1(2), StringTable.ReadString(48287), FormType)
                 Call set_Button02(DirectCast(cbutton2, ButtonNC))
             Case get_Button04().Name
                 OperationCode = 2
                 cbutton2 = get_Button04()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Labs.Title2(2), StringTable.ReadString(48354), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Labs.Title2(2), StringTable.ReadString(48354), FormType)
                 Call set_Button04(DirectCast(cbutton2, ButtonNC))
             Case get_Button05().Name
                 OperationCode = 3
                 cbutton2 = get_Button05()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Labs.Title1(3), StringTable.ReadString(48421), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Labs.Title1(3), StringTable.ReadString(48421), FormType)
                 Call set_Button05(DirectCast(cbutton2, ButtonNC))
             Case get_Button03().Name
                 OperationCode = 4
                 cbutton2 = get_Button03()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Labs.Title2(3), StringTable.ReadString(48494), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Labs.Title2(3), StringTable.ReadString(48494), FormType)
                 Call set_Button03(DirectCast(cbutton2, ButtonNC))
             Case GetButton11().Name
                 OperationCode = 5
                 cbutton2 = GetButton11()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Labs.Title1(0), StringTable.ReadString(48567), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Labs.Title1(0), StringTable.ReadString(48567), FormType)
                 Call SetButton11(DirectCast(cbutton2, ButtonNC))
             Case GetButton9().Name
                 OperationCode = 6
                 cbutton2 = GetButton9()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Labs.Title2(0), StringTable.ReadString(48636), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Labs.Title2(0), StringTable.ReadString(48636), FormType)
                 Call SetButton9(DirectCast(cbutton2, ButtonNC))
             Case GetButton7().Name
                 OperationCode = 7
                 cbutton2 = GetButton7()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Labs.Title1(1), StringTable.ReadString(48705), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Labs.Title1(1), StringTable.ReadString(48705), FormType)
                 Call SetButton7(DirectCast(cbutton2, ButtonNC))
             Case GetButton5().Name
                 OperationCode = 8
                 cbutton2 = GetButton5()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Labs.Title2(1), StringTable.ReadString(48776), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Labs.Title2(1), StringTable.ReadString(48776), FormType)
                 Call SetButton52(DirectCast(cbutton2, ButtonNC))
             Case get_Button01().Name
                 OperationCode = 9
                 cbutton2 = get_Button01()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.Label, StringTable.ReadString(48847), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Legend.Label, StringTable.ReadString(48847), FormType)
                 Call set_Button01(DirectCast(cbutton2, ButtonNC))
             Case Button02().Name
                 OperationCode = 34
                 cbutton2 = Button02()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.Label2, StringTable.ReadString(48910), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Legend.Label2, StringTable.ReadString(48910), FormType)
                 Call Button02(DirectCast(cbutton2, ButtonNC))
             Case get_Button12().Name
                 OperationCode = 10
                 cbutton2 = get_Button12()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Axis(0).Ref.Label, StringTable.ReadString(48973), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Axis(0).Ref.Label, StringTable.ReadString(48973), FormType)
                 Call set_Button12(DirectCast(cbutton2, ButtonNC))
             Case GetButtonFifteen().Name
                 OperationCode = 11
                 cbutton2 = GetButtonFifteen()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Axis(1).Ref.Label, StringTable.ReadString(49048), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Axis(1).Ref.Label, StringTable.ReadString(49048), FormType)
                 Call SetButtonFifteen(DirectCast(cbutton2, ButtonNC))
             Case GetButtonSeventeen().Name
                 OperationCode = 12
                 cbutton2 = GetButtonSeventeen()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Axis(2).Ref.Label, StringTable.ReadString(49125), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Axis(2).Ref.Label, StringTable.ReadString(49125), FormType)
                 Call SetButtonSeventeen(DirectCast(cbutton2, ButtonNC))
             Case get_Button13().Name
                 OperationCode = 13
                 cbutton2 = get_Button13()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Axis(3).Ref.Label, StringTable.ReadString(49198), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Axis(3).Ref.Label, StringTable.ReadString(49198), FormType)
                 Call set_Button13(DirectCast(cbutton2, ButtonNC))
             Case get_Button06().Name
                 OperationCode = 14
                 cbutton2 = get_Button06()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Axis(0).Label, StringTable.ReadString(49277), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Axis(0).Label, StringTable.ReadString(49277), FormType)
                 Call set_Button06(DirectCast(cbutton2, ButtonNC))
             Case GetButtonThirteen().Name
                 OperationCode = 15
                 cbutton2 = GetButtonThirteen()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Axis(1).Label, StringTable.ReadString(49352), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Axis(1).Label, StringTable.ReadString(49352), FormType)
                 Call SetButtonThirteen(DirectCast(cbutton2, ButtonNC))
             Case get_Button07().Name
                 OperationCode = 16
                 cbutton2 = get_Button07()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Axis(2).Label, StringTable.ReadString(49429), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Axis(2).Label, StringTable.ReadString(49429), FormType)
                 Call set_Button07(DirectCast(cbutton2, ButtonNC))
             Case GetButtonEleven().Name
                 OperationCode = 17
                 cbutton2 = GetButtonEleven()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Axis(3).Label, StringTable.ReadString(49502), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Axis(3).Label, StringTable.ReadString(49502), FormType)
                 Call SetButtonEleven(DirectCast(cbutton2, ButtonNC))
             Case get_ContourButton01().Name
                 OperationCode = 18
                 cbutton2 = get_ContourButton01()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), FormType)
                 Call set_ContourButton01(DirectCast(cbutton2, ButtonNC))
             Case get_ContourButton03().Name
                 OperationCode = 19
@@ -219,7 +219,7 @@ Partial Class ContourPlotFrm
                 OperationCode = 21
                 j = ContourPlot.Legend.GroupOrder(CheckedList03().SelectedIndex + 1)
                 cbutton2 = GetButton13()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.GroupLabels(j).TxT, StringTable.ReadString(49713) & j.ToString & StringTable.ReadString(49767), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Legend.GroupLabels(j).TxT, StringTable.ReadString(49713) & j.ToString & StringTable.ReadString(49767), FormType)
                 Call SetButton1(DirectCast(cbutton2, ButtonNC))
             Case GetButtonFive2().Name
                 OperationCode = 22
@@ -227,7 +227,7 @@ Partial Class ContourPlotFrm
             Case GetButtonSeven2().Name
                 OperationCode = 23
                 cbutton2 = GetButtonSeven2()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.TextLabels(0).TxT, StringTable.ReadString(137453), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Legend.TextLabels(0).TxT, StringTable.ReadString(137453), FormType)
                 Call SetButtonSeven2(DirectCast(cbutton2, ButtonNC))
             Case GetButtonSix2().Name
                 OperationCode = 24
@@ -235,7 +235,7 @@ Partial Class ContourPlotFrm
             Case get_ContourButton05().Name
                 OperationCode = 26
                 cbutton2 = get_ContourButton05()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), FormType)
                 Call set_ContourButton05(DirectCast(cbutton2, ButtonNC))
             Case get_ContourButton09().Name
                 OperationCode = 27
@@ -243,7 +243,7 @@ Partial Class ContourPlotFrm
                 ' CheckedList02.
                 m = _vLabOrder(CheckedList02().SelectedIndex + 1)
                 cbutton2 = get_ContourButton09()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.ValueLabels2(m).TxT, StringTable.ReadString(50023) & m.ToString & StringTable.ReadString(49767), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Legend.ValueLabels2(m).TxT, StringTable.ReadString(50023) & m.ToString & StringTable.ReadString(49767), FormType)
                 Call set_ContourButton09(DirectCast(cbutton2, ButtonNC))
             Case get_ContourButton04().Name
                 OperationCode = 28
@@ -255,7 +255,7 @@ Partial Class ContourPlotFrm
             Case get_ContourButton07().Name
                 OperationCode = 30
                 cbutton2 = get_ContourButton07()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), FormType)
                 Call set_ContourButton07(DirectCast(cbutton2, ButtonNC))
             Case GetButton24().Name
                 OperationCode = 31
@@ -263,7 +263,7 @@ Partial Class ContourPlotFrm
                 ' CheckedList01.
                 o = _sLabOrder(CheckedList01().SelectedIndex + 1)
                 cbutton2 = GetButton24()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.SymbolLabels(o).TxT, StringTable.ReadString(50216) & o.ToString & StringTable.ReadString(49767), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Legend.SymbolLabels(o).TxT, StringTable.ReadString(50216) & o.ToString & StringTable.ReadString(49767), FormType)
                 Call SetButton2(DirectCast(cbutton2, ButtonNC))
             Case get_ContourButton06().Name
                 OperationCode = 32
@@ -276,7 +276,7 @@ Partial Class ContourPlotFrm
                 OperationCode = 35
                 x = ContourPlot.Legend.GroupOrder(CheckedList03().SelectedIndex + 1)
                 cbutton2 = Button04()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.GroupLabels(x).Title, StringTable.ReadString(50322), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Legend.GroupLabels(x).Title, StringTable.ReadString(50322), FormType)
                 Call Button04(DirectCast(cbutton2, ButtonNC))
             Case Button03().Name
                 OperationCode = 36
@@ -286,7 +286,7 @@ Partial Class ContourPlotFrm
                 OperationCode = 39
                 vIdx = _vLabOrder(CheckedList02().SelectedIndex + 1)
                 cbutton2 = Button06()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.ValueLabels2(vIdx).Title, StringTable.ReadString(50526), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Legend.ValueLabels2(vIdx).Title, StringTable.ReadString(50526), FormType)
                 Call Button06(DirectCast(cbutton2, ButtonNC))
             Case Button05().Name
                 OperationCode = 40
@@ -296,7 +296,7 @@ Partial Class ContourPlotFrm
                 OperationCode = 41
                 sIdx = _sLabOrder(CheckedList01().SelectedIndex + 1)
                 cbutton2 = Button06()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.SymbolLabels(sIdx).Title, StringTable.ReadString(50526), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Legend.SymbolLabels(sIdx).Title, StringTable.ReadString(50526), FormType)
                 Call Button06(DirectCast(cbutton2, ButtonNC))
             Case Button07().Name
                 OperationCode = 42
@@ -363,7 +363,7 @@ Partial Class ContourPlotFrm
             Case get_Button49().Name
                 OperationCode = 213
                 cbutton2 = get_Button49()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.ContourValLabs.RefVals(0).RefValTxt, StringTable.ReadString(137625), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.ContourValLabs.RefVals(0).RefValTxt, StringTable.ReadString(137625), FormType)
                 Call set_Button49(DirectCast(cbutton2, ButtonNC))
             Case get_Button48().Name
                 OperationCode = 215
@@ -409,17 +409,17 @@ Partial Class ContourPlotFrm
                 OperationCode = 321
                 cbutton2 = GetButton4()
                 ' Comment rows map to Comments(row + 1).
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Labs.Comments(CheckedList06().SelectedIndex + 1), StringTable.ReadString(51897), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Labs.Comments(CheckedList06().SelectedIndex + 1), StringTable.ReadString(51897), FormType)
                 Call SetButton43(DirectCast(cbutton2, ButtonNC))
             Case GetButtonNCSlot90().Name
                 OperationCode = 330
                 cbutton2 = GetButtonNCSlot90()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.GL.Title, StringTable.ReadString(137730), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.GL.Title, StringTable.ReadString(137730), FormType)
                 Call SetButtonNCSlot91(DirectCast(cbutton2, ButtonNC))
             Case GetButtonNCSlot30().Name
                 OperationCode = 331
                 cbutton2 = GetButtonNCSlot30()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.GL.Label, StringTable.ReadString(137817), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.GL.Label, StringTable.ReadString(137817), FormType)
                 Call SetButtonNCSlot31(DirectCast(cbutton2, ButtonNC))
             Case get_Button15().Name
                 OperationCode = 332

@@ -318,7 +318,7 @@ Partial Public NotInheritable Class DblDendroFrm
                 Case GetButton14().Name
                     _dataCount = 1
                     Btn = GetButton14()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Labs.Title1(2), StringTable.ReadString(48287), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Labs.Title1(2), StringTable.ReadString(48287), _formType)
                     ' This fetch, edit, store-back pattern writes Btn back through the setter. The
                     ' cast requires the control to be a ButtonNC, or InvalidCastException is
                     ' thrown.
@@ -326,92 +326,92 @@ Partial Public NotInheritable Class DblDendroFrm
                 Case GetButton18().Name
                     _dataCount = 2
                     Btn = GetButton18()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Labs.Title2(2), StringTable.ReadString(48354), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Labs.Title2(2), StringTable.ReadString(48354), _formType)
                     SetButton18(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButton26().Name
                     _dataCount = 3
                     Btn = GetButton26()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Labs.Title1(3), StringTable.ReadString(48421), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Labs.Title1(3), StringTable.ReadString(48421), _formType)
                     SetButton26(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButton17().Name
                     _dataCount = 4
                     Btn = GetButton17()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Labs.Title2(3), StringTable.ReadString(48494), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Labs.Title2(3), StringTable.ReadString(48494), _formType)
                     SetButton172(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButtonNc24().Name
                     _dataCount = 5
                     Btn = GetButtonNc24()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Labs.Title1(0), StringTable.ReadString(48567), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Labs.Title1(0), StringTable.ReadString(48567), _formType)
                     SetButtonNc24(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButtonNc22().Name
                     _dataCount = 6
                     Btn = GetButtonNc22()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Labs.Title2(0), StringTable.ReadString(48636), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Labs.Title2(0), StringTable.ReadString(48636), _formType)
                     SetButtonNc22(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButtonNc20().Name
                     _dataCount = 7
                     Btn = GetButtonNc20()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Labs.Title1(1), StringTable.ReadString(48705), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Labs.Title1(1), StringTable.ReadString(48705), _formType)
                     SetButtonNc20(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButtonNc18().Name
                     _dataCount = 8
                     Btn = GetButtonNc18()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Labs.Title2(1), StringTable.ReadString(48776), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Labs.Title2(1), StringTable.ReadString(48776), _formType)
                     SetButtonNc18(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButton13().Name
                     _dataCount = 9
                     Btn = GetButton13()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.Label, StringTable.ReadString(48847), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.Label, StringTable.ReadString(48847), _formType)
                     SetButton13(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButton06().Name
                     _dataCount = 34
                     Btn = GetButton06()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.Label2, StringTable.ReadString(48910), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.Label2, StringTable.ReadString(48910), _formType)
                     SetButton06(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButtonNc13().Name
                     _dataCount = 10
                     Btn = GetButtonNc13()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Axis(0).Ref.Label, StringTable.ReadString(150559), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Axis(0).Ref.Label, StringTable.ReadString(150559), _formType)
                     SetButtonNc13(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButton39().Name
                     _dataCount = 11
                     Btn = GetButton39()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Axis(1).Ref.Label, StringTable.ReadString(150676), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Axis(1).Ref.Label, StringTable.ReadString(150676), _formType)
                     SetButton392(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButton40().Name
                     _dataCount = 12
                     Btn = GetButton40()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Axis(2).Ref.Label, StringTable.ReadString(150789), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Axis(2).Ref.Label, StringTable.ReadString(150789), _formType)
                     SetButton40(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButtonNc15().Name
                     _dataCount = 13
                     Btn = GetButtonNc15()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Axis(3).Ref.Label, StringTable.ReadString(150892), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Axis(3).Ref.Label, StringTable.ReadString(150892), _formType)
                     SetButtonNc15(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButton302().Name
                     _dataCount = 14
                     Btn = GetButton302()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Axis(1).Label, StringTable.ReadString(150999), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Axis(1).Label, StringTable.ReadString(150999), _formType)
                     SetButton30(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButtonNc12().Name
                     _dataCount = 15
                     Btn = GetButtonNc12()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Axis(0).Label, StringTable.ReadString(151092), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Axis(0).Label, StringTable.ReadString(151092), _formType)
                     SetButtonNc12(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButton31().Name
                     _dataCount = 16
                     Btn = GetButton31()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Axis(3).Label, StringTable.ReadString(151189), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Axis(3).Label, StringTable.ReadString(151189), _formType)
                     SetButton312(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButtonNc10().Name
                     _dataCount = 17
                     Btn = GetButtonNc10()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Axis(2).Label, StringTable.ReadString(151276), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Axis(2).Label, StringTable.ReadString(151276), _formType)
                     SetButtonNc10(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButton622().Name
                     _dataCount = 18
                     Btn = GetButton622()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), _formType)
                     SetButton63(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButton72().Name
                     _dataCount = 19
@@ -426,12 +426,12 @@ Partial Public NotInheritable Class DblDendroFrm
                     _dataCount = 21
                     Dim GroupNum As Integer = _dendroStructure.Legend.GroupOrder(GetCheckedListBox21().SelectedIndex + 1)
                     Btn = GetGroupLabelButton()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.GroupLabels(GroupNum).TxT, StringTable.ReadString(49713) & GroupNum.ToString() & StringTable.ReadString(49767), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.GroupLabels(GroupNum).TxT, StringTable.ReadString(49713) & GroupNum.ToString() & StringTable.ReadString(49767), _formType)
                     SetGroupLabelButton(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButton2().Name
                     _dataCount = 26
                     Btn = GetButton2()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), _formType)
                     SetButton2(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButton6().Name
                     _dataCount = 27
@@ -439,7 +439,7 @@ Partial Public NotInheritable Class DblDendroFrm
                     ' + 1. VLab(0) has its own buttons.
                     Dim LabNum As Integer = _vLabIndexMap(GetCheckedListBox20().SelectedIndex + 1)
                     Btn = GetButton6()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.ValueLabels2(LabNum).TxT, StringTable.ReadString(50023) & LabNum.ToString() & StringTable.ReadString(49767), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.ValueLabels2(LabNum).TxT, StringTable.ReadString(50023) & LabNum.ToString() & StringTable.ReadString(49767), _formType)
                     SetButton62(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButton1().Name
                     _dataCount = 28
@@ -451,7 +451,7 @@ Partial Public NotInheritable Class DblDendroFrm
                 Case GetButton4().Name
                     _dataCount = 30
                     Btn = GetButton4()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), _formType)
                     SetButton4(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButton8().Name
                     _dataCount = 31
@@ -459,7 +459,7 @@ Partial Public NotInheritable Class DblDendroFrm
                     ' r + 1. SLab(0) has its own buttons.
                     Dim SymNum As Integer = _rowClusterIds(GetCheckedListBox19().SelectedIndex + 1)
                     Btn = GetButton8()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.SymbolLabels(SymNum).TxT, StringTable.ReadString(50216) & SymNum.ToString() & StringTable.ReadString(49767), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.SymbolLabels(SymNum).TxT, StringTable.ReadString(50216) & SymNum.ToString() & StringTable.ReadString(49767), _formType)
                     SetButton8(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButton3().Name
                     _dataCount = 32
@@ -472,7 +472,7 @@ Partial Public NotInheritable Class DblDendroFrm
                     _dataCount = 35
                     Dim GroupNum As Integer = _dendroStructure.Legend.GroupOrder(GetCheckedListBox21().SelectedIndex + 1)
                     Btn = GetButton312()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.GroupLabels(GroupNum).Title, StringTable.ReadString(50322), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.GroupLabels(GroupNum).Title, StringTable.ReadString(50322), _formType)
                     SetButton31(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButton30().Name
                     _dataCount = 36
@@ -482,7 +482,7 @@ Partial Public NotInheritable Class DblDendroFrm
                     _dataCount = 39
                     Dim LabNum As Integer = _vLabIndexMap(GetCheckedListBox20().SelectedIndex + 1)
                     Btn = GetButton34()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.ValueLabels2(LabNum).Title, StringTable.ReadString(50526), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.ValueLabels2(LabNum).Title, StringTable.ReadString(50526), _formType)
                     SetButton34(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButton33().Name
                     _dataCount = 40
@@ -492,7 +492,7 @@ Partial Public NotInheritable Class DblDendroFrm
                     _dataCount = 41
                     Dim SymNum As Integer = _rowClusterIds(GetCheckedListBox19().SelectedIndex + 1)
                     Btn = GetButton34()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.SymbolLabels(SymNum).Title, StringTable.ReadString(50526), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.SymbolLabels(SymNum).Title, StringTable.ReadString(50526), _formType)
                     SetButton34(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButton38().Name
                     _dataCount = 42
@@ -558,17 +558,17 @@ Partial Public NotInheritable Class DblDendroFrm
                     _dataCount = 321
                     Btn = GetButton16()
                     ' Comments are addressed as list row + 1.
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Labs.Comments(GetCheckedListBox25().SelectedIndex + 1), StringTable.ReadString(51897), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Labs.Comments(GetCheckedListBox25().SelectedIndex + 1), StringTable.ReadString(51897), _formType)
                     SetButton17(CType(Btn, RenlevoControls.ButtonNC))
                 Case GetButton01().Name
                     _dataCount = 330
                     Btn = GetButton01()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.GL.Title, StringTable.ReadString(151759), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.GL.Title, StringTable.ReadString(151759), _formType)
                     SetButton01(CType(Btn, RenlevoControls.ButtonNC))
                 Case get_ButtonNc36().Name
                     _dataCount = 331
                     Btn = get_ButtonNc36()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.GL.Label, StringTable.ReadString(151846), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.GL.Label, StringTable.ReadString(151846), _formType)
                     set_ButtonNc36(CType(Btn, RenlevoControls.ButtonNC))
                 Case get_ButtonNc31().Name
                     _dataCount = 332

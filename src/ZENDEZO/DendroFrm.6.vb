@@ -95,62 +95,62 @@ Namespace ZENDEZO
                     ' ButtonNc4 both edit Labs.Title1(2).
                     Case ButtonNc4.Name
                         _chartIndex = 1
-                        AxisHelper.EditTextLineButton(ButtonNc4, _dendro.Labs.Title1(2), "", FormType)
+                        AxisHelper.EditTextFormat(ButtonNc4, _dendro.Labs.Title1(2), "", FormType)
                     Case ButtonNc6.Name
                         _chartIndex = 2
-                        AxisHelper.EditTextLineButton(ButtonNc6, _dendro.Labs.Title2(2), "", FormType)
+                        AxisHelper.EditTextFormat(ButtonNc6, _dendro.Labs.Title2(2), "", FormType)
                     Case ButtonNc7.Name
                         _chartIndex = 3
-                        AxisHelper.EditTextLineButton(ButtonNc7, _dendro.Labs.Title1(3), "", FormType)
+                        AxisHelper.EditTextFormat(ButtonNc7, _dendro.Labs.Title1(3), "", FormType)
                     Case ButtonNc5.Name
                         _chartIndex = 4
-                        AxisHelper.EditTextLineButton(ButtonNc5, _dendro.Labs.Title2(3), "", FormType)
+                        AxisHelper.EditTextFormat(ButtonNc5, _dendro.Labs.Title2(3), "", FormType)
                     Case NcButton11.Name
                         _chartIndex = 5
-                        AxisHelper.EditTextLineButton(NcButton11, _dendro.Labs.Title1(0), "", FormType)
+                        AxisHelper.EditTextFormat(NcButton11, _dendro.Labs.Title1(0), "", FormType)
                     Case NcButton09.Name
                         _chartIndex = 6
-                        AxisHelper.EditTextLineButton(NcButton09, _dendro.Labs.Title2(0), "", FormType)
+                        AxisHelper.EditTextFormat(NcButton09, _dendro.Labs.Title2(0), "", FormType)
                     Case NcButton07.Name
                         _chartIndex = 7
-                        AxisHelper.EditTextLineButton(NcButton07, _dendro.Labs.Title1(1), "", FormType)
+                        AxisHelper.EditTextFormat(NcButton07, _dendro.Labs.Title1(1), "", FormType)
                     Case NcButton05.Name
                         _chartIndex = 8
-                        AxisHelper.EditTextLineButton(NcButton05, _dendro.Labs.Title2(1), "", FormType)
+                        AxisHelper.EditTextFormat(NcButton05, _dendro.Labs.Title2(1), "", FormType)
                     Case ButtonNc3.Name
                         _chartIndex = 9
-                        AxisHelper.EditTextLineButton(ButtonNc3, _dendro.Legend.Label, "", FormType)
+                        AxisHelper.EditTextFormat(ButtonNc3, _dendro.Legend.Label, "", FormType)
                     Case ButtonFirst.Name
                         _chartIndex = 34
-                        AxisHelper.EditTextLineButton(ButtonFirst, _dendro.Legend.Label2, "", FormType)
+                        AxisHelper.EditTextFormat(ButtonFirst, _dendro.Legend.Label2, "", FormType)
 
                     Case ButtonNc13.Name
                         _chartIndex = 10
-                        AxisHelper.EditTextLineButton(ButtonNc13, _dendro.Axis(0).Ref.Label, "", FormType)
+                        AxisHelper.EditTextFormat(ButtonNc13, _dendro.Axis(0).Ref.Label, "", FormType)
                     Case Button15.Name
                         _chartIndex = 11
-                        AxisHelper.EditTextLineButton(Button15, _dendro.Axis(1).Ref.Label, "", FormType)
+                        AxisHelper.EditTextFormat(Button15, _dendro.Axis(1).Ref.Label, "", FormType)
                     Case Button17.Name
                         _chartIndex = 12
-                        AxisHelper.EditTextLineButton(Button17, _dendro.Axis(2).Ref.Label, "", FormType)
+                        AxisHelper.EditTextFormat(Button17, _dendro.Axis(2).Ref.Label, "", FormType)
                     Case ButtonNc14.Name
                         _chartIndex = 13
-                        AxisHelper.EditTextLineButton(ButtonNc14, _dendro.Axis(3).Ref.Label, "", FormType)
+                        AxisHelper.EditTextFormat(ButtonNc14, _dendro.Axis(3).Ref.Label, "", FormType)
                     Case ButtonNc8.Name
                         _chartIndex = 14
-                        AxisHelper.EditTextLineButton(ButtonNc8, _dendro.Axis(0).Label, "", FormType)
+                        AxisHelper.EditTextFormat(ButtonNc8, _dendro.Axis(0).Label, "", FormType)
                     Case Button13.Name
                         _chartIndex = 15
-                        AxisHelper.EditTextLineButton(Button13, _dendro.Axis(1).Label, "", FormType)
+                        AxisHelper.EditTextFormat(Button13, _dendro.Axis(1).Label, "", FormType)
                     Case ButtonNc9.Name
                         _chartIndex = 16
-                        AxisHelper.EditTextLineButton(ButtonNc9, _dendro.Axis(2).Label, "", FormType)
+                        AxisHelper.EditTextFormat(ButtonNc9, _dendro.Axis(2).Label, "", FormType)
                     Case Button11.Name
                         _chartIndex = 17
-                        AxisHelper.EditTextLineButton(Button11, _dendro.Axis(3).Label, "", FormType)
+                        AxisHelper.EditTextFormat(Button11, _dendro.Axis(3).Label, "", FormType)
                     Case Button4.Name
                         _chartIndex = 18
-                        AxisHelper.EditTextLineButton(Button4, _dendro.Legend.GroupLabels(0).TxT, "", FormType)
+                        AxisHelper.EditTextFormat(Button4, _dendro.Legend.GroupLabels(0).TxT, "", FormType)
                     Case Button6.Name
                         _chartIndex = 19
                         ' Uses entry 0 of GLab, not the selected group.
@@ -166,16 +166,16 @@ Namespace ZENDEZO
                     Case ButtonA.Name
                         _chartIndex = 21
                         Ax = _dendro.Legend.GroupOrder(CheckedListThird.SelectedIndex + 1)
-                        AxisHelper.EditTextLineButton(ButtonA, _dendro.Legend.GroupLabels(Ax).TxT, "Group" + Ax.ToString + " Symbol-Title ", FormType)
+                        AxisHelper.EditTextFormat(ButtonA, _dendro.Legend.GroupLabels(Ax).TxT, "Group" + Ax.ToString + " Symbol-Title ", FormType)
                     Case Button8.Name
                         _chartIndex = 26
-                        AxisHelper.EditTextLineButton(Button8, _dendro.Legend.ValueLabels2(0).TxT, "", FormType)
+                        AxisHelper.EditTextFormat(Button8, _dendro.Legend.ValueLabels2(0).TxT, "", FormType)
                     Case ButtonFour.Name
                         _chartIndex = 27
                         ' _vLabIndexes maps rows of CheckedListSecond to VLab indexes in the same
                         ' 1-based way.
                         Ax = _vLabIndexes(CheckedListSecond.SelectedIndex + 1)
-                        AxisHelper.EditTextLineButton(ButtonFour, _dendro.Legend.ValueLabels2(Ax).TxT, "Group" + Ax.ToString + " Symbol-Title ", FormType)
+                        AxisHelper.EditTextFormat(ButtonFour, _dendro.Legend.ValueLabels2(Ax).TxT, "Group" + Ax.ToString + " Symbol-Title ", FormType)
                     Case Button7.Name
                         _chartIndex = 28
                         AxisHelper.EditTextLine(2, 3, "", _dendro.Legend.ValueLabels2(0).TxT, FormType)
@@ -185,12 +185,12 @@ Namespace ZENDEZO
                         AxisHelper.EditTextLine(2, 3, "Group" + Ax.ToString + " Symbol ", _dendro.Legend.ValueLabels2(Ax).TxT, FormType)
                     Case ButtonTwo.Name
                         _chartIndex = 30
-                        AxisHelper.EditTextLineButton(ButtonTwo, _dendro.Legend.SymbolLabels(0).TxT, "", FormType)
+                        AxisHelper.EditTextFormat(ButtonTwo, _dendro.Legend.SymbolLabels(0).TxT, "", FormType)
                     Case ButtonSix.Name
                         _chartIndex = 31
                         ' _dendroOrderC maps rows of CheckedListFirst to SLab indexes.
                         Ax = _dendroOrderC(CheckedListFirst.SelectedIndex + 1)
-                        AxisHelper.EditTextLineButton(ButtonSix, _dendro.Legend.SymbolLabels(Ax).TxT, "Group" + Ax.ToString + " Symbol-Title ", FormType)
+                        AxisHelper.EditTextFormat(ButtonSix, _dendro.Legend.SymbolLabels(Ax).TxT, "Group" + Ax.ToString + " Symbol-Title ", FormType)
                     Case ButtonOne.Name
                         _chartIndex = 32
                         AxisHelper.EditTextLine(2, 3, "", _dendro.Legend.SymbolLabels(0).TxT, FormType)
@@ -202,7 +202,7 @@ Namespace ZENDEZO
                     Case ButtonThird.Name
                         _chartIndex = 35
                         Ax = _dendro.Legend.GroupOrder(CheckedListThird.SelectedIndex + 1)
-                        AxisHelper.EditTextLineButton(ButtonThird, _dendro.Legend.GroupLabels(Ax).Title, "", FormType)
+                        AxisHelper.EditTextFormat(ButtonThird, _dendro.Legend.GroupLabels(Ax).Title, "", FormType)
                     Case ButtonSecond.Name
                         _chartIndex = 36
                         Ax = _dendro.Legend.GroupOrder(CheckedListThird.SelectedIndex + 1)
@@ -211,7 +211,7 @@ Namespace ZENDEZO
                     Case ButtonFifth.Name
                         _chartIndex = 39
                         Ax = _vLabIndexes(CheckedListSecond.SelectedIndex + 1)
-                        AxisHelper.EditTextLineButton(ButtonFifth, _dendro.Legend.ValueLabels2(Ax).Title, "", FormType)
+                        AxisHelper.EditTextFormat(ButtonFifth, _dendro.Legend.ValueLabels2(Ax).Title, "", FormType)
                     Case ButtonFourth.Name
                         _chartIndex = 40
                         Ax = _vLabIndexes(CheckedListSecond.SelectedIndex + 1)
@@ -219,7 +219,7 @@ Namespace ZENDEZO
                     Case ButtonSeventh.Name
                         _chartIndex = 41
                         Ax = _dendroOrderC(CheckedListFirst.SelectedIndex + 1)
-                        AxisHelper.EditTextLineButton(ButtonFifth, _dendro.Legend.SymbolLabels(Ax).Title, "", FormType)
+                        AxisHelper.EditTextFormat(ButtonFifth, _dendro.Legend.SymbolLabels(Ax).Title, "", FormType)
                     Case ButtonSixth.Name
                         _chartIndex = 42
                         Ax = _dendroOrderC(CheckedListFirst.SelectedIndex + 1)
@@ -268,7 +268,7 @@ Namespace ZENDEZO
                         PlotFormFactory.ShowAxisExtendDialog(_dendro.Meta, "", FormType)
                     Case Button2.Name
                         _chartIndex = 321
-                        AxisHelper.EditTextLineButton(Button2, _dendro.Labs.Comments(CheckedListSixth.SelectedIndex + 1), "", FormType)
+                        AxisHelper.EditTextFormat(Button2, _dendro.Labs.Comments(CheckedListSixth.SelectedIndex + 1), "", FormType)
                     Case ExitButton.Name
                         _chartIndex = 557
                         AxisHelper.ShowLineFormDialog("", _dendro.Dendro.ClusterLine.Line, _dendro.Dendro.ClusterLine.LineAddEnds, FormType)

@@ -144,73 +144,73 @@ Partial Class ForestPlotFrm
                     ' The font editor receives the button and may change it. The setter stores it
                     ' back so the change stays on the form.
                     button = GetButton4()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Labs.Title1(2), StringTable.ReadString(48287), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.Labs.Title1(2), StringTable.ReadString(48287), FormKind)
                     SetButton4(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton6().Name)
                     _activeItemCode = 2
                     button = GetButton6()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Labs.Title2(2), StringTable.ReadString(48354), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.Labs.Title2(2), StringTable.ReadString(48354), FormKind)
                     SetButton6(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton7().Name)
                     _activeItemCode = 3
                     button = GetButton7()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Labs.Title1(3), StringTable.ReadString(48421), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.Labs.Title1(3), StringTable.ReadString(48421), FormKind)
                     SetButton7(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton5().Name)
                     _activeItemCode = 4
                     button = GetButton5()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Labs.Title2(3), StringTable.ReadString(48494), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.Labs.Title2(3), StringTable.ReadString(48494), FormKind)
                     SetButton5(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton122().Name)
                     _activeItemCode = 5
                     button = GetButton122()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Labs.Title1(0), StringTable.ReadString(48567), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.Labs.Title1(0), StringTable.ReadString(48567), FormKind)
                     SetButton122(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton102().Name)
                     _activeItemCode = 6
                     button = GetButton102()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Labs.Title2(0), StringTable.ReadString(48636), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.Labs.Title2(0), StringTable.ReadString(48636), FormKind)
                     SetButton102(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton08().Name)
                     _activeItemCode = 7
                     button = GetButton08()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Labs.Title1(1), StringTable.ReadString(48705), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.Labs.Title1(1), StringTable.ReadString(48705), FormKind)
                     SetButton08(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton06().Name)
                     _activeItemCode = 8
                     button = GetButton06()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Labs.Title2(1), StringTable.ReadString(48776), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.Labs.Title2(1), StringTable.ReadString(48776), FormKind)
                     SetButton062(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton32().Name)
                     _activeItemCode = 9
                     button = GetButton32()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.Label, StringTable.ReadString(48847), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.Legend.Label, StringTable.ReadString(48847), FormKind)
                     SetButton32(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton3().Name)
                     _activeItemCode = 34
                     button = GetButton3()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.Label2, StringTable.ReadString(48910), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.Legend.Label2, StringTable.ReadString(48910), FormKind)
                     SetButton3(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton13().Name)
                     _activeItemCode = 10
                     button = GetButton13()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Axis(0).Ref.Label, StringTable.ReadString(48973), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.Axis(0).Ref.Label, StringTable.ReadString(48973), FormKind)
                     SetButton132(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetResetButton2().Name)
                     _activeItemCode = 61
                     button = GetResetButton2()
-                    AxisHelper.EditLabelFont(button, PlotStructure.DataLabel, StringTable.ReadString(52164), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.DataLabel, StringTable.ReadString(52164), FormKind)
                     SetResetButton(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetApplyButton().Name)
@@ -225,43 +225,43 @@ Partial Class ForestPlotFrm
                 Case (ButtonName = GetButtonControl15().Name)
                     _activeItemCode = 11
                     button = GetButtonControl15()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Axis(1).Ref.Label, StringTable.ReadString(49048), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.Axis(1).Ref.Label, StringTable.ReadString(49048), FormKind)
                     SetButtonControl15(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButtonControl17().Name)
                     _activeItemCode = 12
                     button = GetButtonControl17()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Axis(2).Ref.Label, StringTable.ReadString(49125), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.Axis(2).Ref.Label, StringTable.ReadString(49125), FormKind)
                     SetButton01(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton14().Name)
                     _activeItemCode = 13
                     button = GetButton14()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Axis(3).Ref.Label, StringTable.ReadString(49198), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.Axis(3).Ref.Label, StringTable.ReadString(49198), FormKind)
                     SetButton14(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton8().Name)
                     _activeItemCode = 14
                     button = GetButton8()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Axis(0).Label, StringTable.ReadString(87381), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.Axis(0).Label, StringTable.ReadString(87381), FormKind)
                     SetButton8(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButtonControl13().Name)
                     _activeItemCode = 15
                     button = GetButtonControl13()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Axis(1).Label, StringTable.ReadString(87488), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.Axis(1).Label, StringTable.ReadString(87488), FormKind)
                     SetButtonControl13(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton9().Name)
                     _activeItemCode = 16
                     button = GetButton9()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Axis(2).Label, StringTable.ReadString(87595), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.Axis(2).Label, StringTable.ReadString(87595), FormKind)
                     SetButton9(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButtonControl11().Name)
                     _activeItemCode = 17
                     button = GetButtonControl11()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Axis(3).Label, StringTable.ReadString(87698), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.Axis(3).Label, StringTable.ReadString(87698), FormKind)
                     SetButtonControl11(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton043().Name)
@@ -269,7 +269,7 @@ Partial Class ForestPlotFrm
                     button = GetButton043()
                     ' Entry 0 of GLab is the entry shared by all groups. It is edited directly,
                     ' without a list selection.
-                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), FormKind)
                     SetButton043(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton063().Name)
@@ -288,7 +288,7 @@ Partial Class ForestPlotFrm
                     _activeItemCode = 21
                     x = PlotStructure.Legend.GroupOrder(GetCheckedListBox18().SelectedIndex + 1)
                     button = GetForestButton()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.GroupLabels(x).TxT, StringTable.ReadString(49713) + x.ToString + StringTable.ReadString(49767), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.Legend.GroupLabels(x).TxT, StringTable.ReadString(49713) + x.ToString + StringTable.ReadString(49767), FormKind)
                     SetForestButton(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetLayoutFontButton().Name)
@@ -296,7 +296,7 @@ Partial Class ForestPlotFrm
                     button = GetLayoutFontButton()
                     ' TLab(0) is the entry shared by all legend labels. _pendingText is only part
                     ' of the caption.
-                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.TextLabels(0).TxT, StringTable.ReadString(49824) + _pendingText + StringTable.ReadString(49767), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.Legend.TextLabels(0).TxT, StringTable.ReadString(49824) + _pendingText + StringTable.ReadString(49767), FormKind)
                     SetLayoutFontButton(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetLabelFontButton().Name)
@@ -305,7 +305,7 @@ Partial Class ForestPlotFrm
                     ' _legendNames is indexed with the same mapped value.
                     x = _legendIndexMap(GetCheckedListBox1().SelectedIndex + 1)
                     button = GetLabelFontButton()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.TextLabels(x).TxT, StringTable.ReadString(49824) + _pendingText + StringTable.ReadString(49839) + _legendNames(x) + StringTable.ReadString(49844), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.Legend.TextLabels(x).TxT, StringTable.ReadString(49824) + _pendingText + StringTable.ReadString(49839) + _legendNames(x) + StringTable.ReadString(49844), FormKind)
                     SetLabelFontButton(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetLayoutShiftButton().Name)
@@ -320,7 +320,7 @@ Partial Class ForestPlotFrm
                 Case (ButtonName = GetButton012().Name)
                     _activeItemCode = 26
                     button = GetButton012()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), FormKind)
                     SetButton012(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton053().Name)
@@ -329,7 +329,7 @@ Partial Class ForestPlotFrm
                     ' way GroupOrder does for GLab.
                     x = _vLabOrder(GetCheckedListBox17().SelectedIndex + 1)
                     button = GetButton053()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.ValueLabels2(x).TxT, StringTable.ReadString(50023) + x.ToString + StringTable.ReadString(49767), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.Legend.ValueLabels2(x).TxT, StringTable.ReadString(50023) + x.ToString + StringTable.ReadString(49767), FormKind)
                     SetButton052(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton07().Name)
@@ -344,14 +344,14 @@ Partial Class ForestPlotFrm
                 Case (ButtonName = GetButton033().Name)
                     _activeItemCode = 30
                     button = GetButton033()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), FormKind)
                     SetButton033(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton072().Name)
                     _activeItemCode = 31
                     x = _sLabOrder(GetCheckedListBox16().SelectedIndex + 1)
                     button = GetButton072()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.SymbolLabels(x).TxT, StringTable.ReadString(50216) + x.ToString + StringTable.ReadString(49767), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.Legend.SymbolLabels(x).TxT, StringTable.ReadString(50216) + x.ToString + StringTable.ReadString(49767), FormKind)
                     SetButton07(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton022().Name)
@@ -367,7 +367,7 @@ Partial Class ForestPlotFrm
                     _activeItemCode = 35
                     x = PlotStructure.Legend.GroupOrder(GetCheckedListBox18().SelectedIndex + 1)
                     button = GetButton28()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.GroupLabels(x).Title, StringTable.ReadString(50322), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.Legend.GroupLabels(x).Title, StringTable.ReadString(50322), FormKind)
                     SetButton28(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton27().Name)
@@ -379,7 +379,7 @@ Partial Class ForestPlotFrm
                     _activeItemCode = 37
                     y = _legendIndexMap(GetCheckedListBox1().SelectedIndex + 1)
                     button = GetButton22()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.TextLabels(y).Title, StringTable.ReadString(50430), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.Legend.TextLabels(y).Title, StringTable.ReadString(50430), FormKind)
                     SetButton2(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton1().Name)
@@ -391,7 +391,7 @@ Partial Class ForestPlotFrm
                     _activeItemCode = 39
                     y = _vLabOrder(GetCheckedListBox17().SelectedIndex + 1)
                     button = GetButton31()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.ValueLabels2(y).Title, StringTable.ReadString(50526), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.Legend.ValueLabels2(y).Title, StringTable.ReadString(50526), FormKind)
                     SetButton31(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton30().Name)
@@ -403,7 +403,7 @@ Partial Class ForestPlotFrm
                     _activeItemCode = 41
                     y = _sLabOrder(GetCheckedListBox16().SelectedIndex + 1)
                     button = GetButton31()
-                    AxisHelper.EditLabelFont(button, PlotStructure.Legend.SymbolLabels(y).Title, StringTable.ReadString(50526), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.Legend.SymbolLabels(y).Title, StringTable.ReadString(50526), FormKind)
                     SetButton31(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetButton35().Name)
@@ -482,7 +482,7 @@ Partial Class ForestPlotFrm
                     button = GetButton02()
                     ' The comment list row plus 1 gives the comment index, the same mapping used
                     ' by the remove case.
-                    AxisHelper.EditLabelFont(button, PlotStructure.Labs.Comments(GetCheckedListBox22().SelectedIndex + 1), StringTable.ReadString(51897), FormKind)
+                    AxisHelper.EditTextFormat(button, PlotStructure.Labs.Comments(GetCheckedListBox22().SelectedIndex + 1), StringTable.ReadString(51897), FormKind)
                     SetButton02(CType(button, RenlevoControls.ButtonNC))
 
                 Case (ButtonName = GetCloseButton().Name)

@@ -97,68 +97,68 @@ Partial Public NotInheritable Class MosaicPlotFrm
 					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48244), MosaicPlot.Legend.Label2, FormKind)
 				Case NcButtonSixth.Name
 					_currentActionCode = 1
-					AxisHelper.ShowTextFormatDialog(NcButtonSixth, MosaicPlot.Labs.Title1(2), StringTable.ReadString(48287), FormKind)
+					AxisHelper.EditTextFormat(NcButtonSixth, MosaicPlot.Labs.Title1(2), StringTable.ReadString(48287), FormKind)
 				Case Button02.Name
 					_currentActionCode = 2
-					AxisHelper.ShowTextFormatDialog(Button02, MosaicPlot.Labs.Title2(2), StringTable.ReadString(48354), FormKind)
+					AxisHelper.EditTextFormat(Button02, MosaicPlot.Labs.Title2(2), StringTable.ReadString(48354), FormKind)
 				Case Button10.Name
 					_currentActionCode = 3
-					AxisHelper.ShowTextFormatDialog(Button10, MosaicPlot.Labs.Title1(3), StringTable.ReadString(48421), FormKind)
+					AxisHelper.EditTextFormat(Button10, MosaicPlot.Labs.Title1(3), StringTable.ReadString(48421), FormKind)
 				Case Button01.Name
 					_currentActionCode = 4
-					AxisHelper.ShowTextFormatDialog(Button01, MosaicPlot.Labs.Title2(3), StringTable.ReadString(48494), FormKind)
+					AxisHelper.EditTextFormat(Button01, MosaicPlot.Labs.Title2(3), StringTable.ReadString(48494), FormKind)
 				Case Button73.Name
 					_currentActionCode = 5
-					AxisHelper.ShowTextFormatDialog(Button73, MosaicPlot.Labs.Title1(0), StringTable.ReadString(48567), FormKind)
+					AxisHelper.EditTextFormat(Button73, MosaicPlot.Labs.Title1(0), StringTable.ReadString(48567), FormKind)
 				Case Button5.Name
 					_currentActionCode = 6
-					AxisHelper.ShowTextFormatDialog(Button5, MosaicPlot.Labs.Title2(0), StringTable.ReadString(48636), FormKind)
+					AxisHelper.EditTextFormat(Button5, MosaicPlot.Labs.Title2(0), StringTable.ReadString(48636), FormKind)
 				Case Button310.Name
 					_currentActionCode = 7
-					AxisHelper.ShowTextFormatDialog(Button310, MosaicPlot.Labs.Title1(1), StringTable.ReadString(48705), FormKind)
+					AxisHelper.EditTextFormat(Button310, MosaicPlot.Labs.Title1(1), StringTable.ReadString(48705), FormKind)
 				Case Button1.Name
 					_currentActionCode = 8
-					AxisHelper.ShowTextFormatDialog(Button1, MosaicPlot.Labs.Title2(1), StringTable.ReadString(48776), FormKind)
+					AxisHelper.EditTextFormat(Button1, MosaicPlot.Labs.Title2(1), StringTable.ReadString(48776), FormKind)
 				Case NcButtonFifth.Name
 					_currentActionCode = 9
-					AxisHelper.ShowTextFormatDialog(NcButtonFifth, MosaicPlot.Legend.Label, StringTable.ReadString(48847), FormKind)
+					AxisHelper.EditTextFormat(NcButtonFifth, MosaicPlot.Legend.Label, StringTable.ReadString(48847), FormKind)
 				Case Button23.Name
 					_currentActionCode = 34
-					AxisHelper.ShowTextFormatDialog(Button23, MosaicPlot.Legend.Label2, StringTable.ReadString(48910), FormKind)
+					AxisHelper.EditTextFormat(Button23, MosaicPlot.Legend.Label2, StringTable.ReadString(48910), FormKind)
 				Case Button60.Name
 					_currentActionCode = 10
-					AxisHelper.ShowTextFormatDialog(Button60, MosaicPlot.Axis(0).Ref.Label, StringTable.ReadString(48973), FormKind)
+					AxisHelper.EditTextFormat(Button60, MosaicPlot.Axis(0).Ref.Label, StringTable.ReadString(48973), FormKind)
 				Case PrintButton.Name
 					_currentActionCode = 61
-					AxisHelper.ShowTextFormatDialog(PrintButton, MosaicPlot.DataLabel, StringTable.ReadString(52164), FormKind)
+					AxisHelper.EditTextFormat(PrintButton, MosaicPlot.DataLabel, StringTable.ReadString(52164), FormKind)
 				Case ExportButton.Name
 					_currentActionCode = 62
 					If MosaicPlot.PD.Orientation = 0 Then dataLabelKind = 12 Else dataLabelKind = 10
 					AxisHelper.EditTextLine(0, dataLabelKind, StringTable.ReadString(52229), MosaicPlot.DataLabel, FormKind)
 				Case Button72.Name
 					_currentActionCode = 11
-					AxisHelper.ShowTextFormatDialog(Button72, MosaicPlot.Axis(1).Ref.Label, StringTable.ReadString(49048), FormKind)
+					AxisHelper.EditTextFormat(Button72, MosaicPlot.Axis(1).Ref.Label, StringTable.ReadString(49048), FormKind)
 				Case Button96.Name
 					_currentActionCode = 12
-					AxisHelper.ShowTextFormatDialog(Button96, MosaicPlot.Axis(2).Ref.Label, StringTable.ReadString(49125), FormKind)
+					AxisHelper.EditTextFormat(Button96, MosaicPlot.Axis(2).Ref.Label, StringTable.ReadString(49125), FormKind)
 				Case Button104.Name
 					_currentActionCode = 13
-					AxisHelper.ShowTextFormatDialog(Button104, MosaicPlot.Axis(3).Ref.Label, StringTable.ReadString(49198), FormKind)
+					AxisHelper.EditTextFormat(Button104, MosaicPlot.Axis(3).Ref.Label, StringTable.ReadString(49198), FormKind)
 				Case Button13.Name
 					_currentActionCode = 14
-					AxisHelper.ShowTextFormatDialog(Button13, MosaicPlot.Axis(0).Label, StringTable.ReadString(87381), FormKind)
+					AxisHelper.EditTextFormat(Button13, MosaicPlot.Axis(0).Label, StringTable.ReadString(87381), FormKind)
 				Case Button49.Name
 					_currentActionCode = 15
-					AxisHelper.ShowTextFormatDialog(Button49, MosaicPlot.Axis(1).Label, StringTable.ReadString(87488), FormKind)
+					AxisHelper.EditTextFormat(Button49, MosaicPlot.Axis(1).Label, StringTable.ReadString(87488), FormKind)
 				Case Button15.Name
 					_currentActionCode = 16
-					AxisHelper.ShowTextFormatDialog(Button15, MosaicPlot.Axis(2).Label, StringTable.ReadString(87595), FormKind)
+					AxisHelper.EditTextFormat(Button15, MosaicPlot.Axis(2).Label, StringTable.ReadString(87595), FormKind)
 				Case Button45.Name
 					_currentActionCode = 17
-					AxisHelper.ShowTextFormatDialog(Button45, MosaicPlot.Axis(3).Label, StringTable.ReadString(87698), FormKind)
+					AxisHelper.EditTextFormat(Button45, MosaicPlot.Axis(3).Label, StringTable.ReadString(87698), FormKind)
 				Case Button472.Name
 					_currentActionCode = 18
-					AxisHelper.ShowTextFormatDialog(Button472, MosaicPlot.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), FormKind)
+					AxisHelper.EditTextFormat(Button472, MosaicPlot.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), FormKind)
 				Case Button522.Name
 					_currentActionCode = 19
 					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), MosaicPlot.Legend.GroupLabels(0).TxT, FormKind)
@@ -173,15 +173,15 @@ Partial Public NotInheritable Class MosaicPlotFrm
 				Case Button17.Name
 					_currentActionCode = 21
 					groupFormatIndex = MosaicPlot.Legend.GroupOrder(CheckedListBox2.SelectedIndex + 1)
-					AxisHelper.ShowTextFormatDialog(Button17, MosaicPlot.Legend.GroupLabels(groupFormatIndex).TxT, StringTable.ReadString(49713) & groupFormatIndex.ToString() & StringTable.ReadString(49767), FormKind)
+					AxisHelper.EditTextFormat(Button17, MosaicPlot.Legend.GroupLabels(groupFormatIndex).TxT, StringTable.ReadString(49713) & groupFormatIndex.ToString() & StringTable.ReadString(49767), FormKind)
 				Case Button25.Name
 					_currentActionCode = 26
-					AxisHelper.ShowTextFormatDialog(Button25, MosaicPlot.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), FormKind)
+					AxisHelper.EditTextFormat(Button25, MosaicPlot.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), FormKind)
 				Case LoadButton.Name
 					_currentActionCode = 27
 					' _rowOrder does for line labels (VLab) what GroupOrder does for group labels.
 					lineFormatIndex = _rowOrder(CheckedListBox1.SelectedIndex + 1)
-					AxisHelper.ShowTextFormatDialog(LoadButton, MosaicPlot.Legend.ValueLabels2(lineFormatIndex).TxT, StringTable.ReadString(50023) & lineFormatIndex.ToString() & StringTable.ReadString(49767), FormKind)
+					AxisHelper.EditTextFormat(LoadButton, MosaicPlot.Legend.ValueLabels2(lineFormatIndex).TxT, StringTable.ReadString(50023) & lineFormatIndex.ToString() & StringTable.ReadString(49767), FormKind)
 				Case Button12.Name
 					_currentActionCode = 28
 					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), MosaicPlot.Legend.ValueLabels2(0).TxT, FormKind)
@@ -191,13 +191,13 @@ Partial Public NotInheritable Class MosaicPlotFrm
 					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & lineTextIndex.ToString() & StringTable.ReadString(49740), MosaicPlot.Legend.ValueLabels2(lineTextIndex).TxT, FormKind)
 				Case Button42.Name
 					_currentActionCode = 30
-					AxisHelper.ShowTextFormatDialog(Button42, MosaicPlot.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), FormKind)
+					AxisHelper.EditTextFormat(Button42, MosaicPlot.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), FormKind)
 				Case AuxButton.Name
 					_currentActionCode = 31
 					' _sLabIndexMap maps the symbol list position to the SLab index in the same
 					' way.
 					symbolFormatIndex = _sLabIndexMap(CheckedListBox28.SelectedIndex + 1)
-					AxisHelper.ShowTextFormatDialog(AuxButton, MosaicPlot.Legend.SymbolLabels(symbolFormatIndex).TxT, StringTable.ReadString(50216) & symbolFormatIndex.ToString() & StringTable.ReadString(49767), FormKind)
+					AxisHelper.EditTextFormat(AuxButton, MosaicPlot.Legend.SymbolLabels(symbolFormatIndex).TxT, StringTable.ReadString(50216) & symbolFormatIndex.ToString() & StringTable.ReadString(49767), FormKind)
 				Case Button3.Name
 					_currentActionCode = 32
 					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), MosaicPlot.Legend.SymbolLabels(0).TxT, FormKind)
@@ -208,7 +208,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
 				Case Button2.Name
 					_currentActionCode = 35
 					groupTitleFormatIndex = MosaicPlot.Legend.GroupOrder(CheckedListBox2.SelectedIndex + 1)
-					AxisHelper.ShowTextFormatDialog(Button2, MosaicPlot.Legend.GroupLabels(groupTitleFormatIndex).Title, StringTable.ReadString(50322), FormKind)
+					AxisHelper.EditTextFormat(Button2, MosaicPlot.Legend.GroupLabels(groupTitleFormatIndex).Title, StringTable.ReadString(50322), FormKind)
 				Case Button14.Name
 					_currentActionCode = 36
 					groupTitleIndex = MosaicPlot.Legend.GroupOrder(CheckedListBox2.SelectedIndex + 1)
@@ -216,7 +216,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
 				Case DefaultsButton.Name
 					_currentActionCode = 39
 					lineTitleFormatIndex = _rowOrder(CheckedListBox1.SelectedIndex + 1)
-					AxisHelper.ShowTextFormatDialog(DefaultsButton, MosaicPlot.Legend.ValueLabels2(lineTitleFormatIndex).Title, StringTable.ReadString(50526), FormKind)
+					AxisHelper.EditTextFormat(DefaultsButton, MosaicPlot.Legend.ValueLabels2(lineTitleFormatIndex).Title, StringTable.ReadString(50526), FormKind)
 				Case RefreshButton.Name
 					_currentActionCode = 40
 					lineTitleIndex = _rowOrder(CheckedListBox1.SelectedIndex + 1)
@@ -224,7 +224,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
 				Case Button26.Name
 					_currentActionCode = 41
 					symbolTitleFormatIndex = _sLabIndexMap(CheckedListBox28.SelectedIndex + 1)
-					AxisHelper.ShowTextFormatDialog(DefaultsButton, MosaicPlot.Legend.SymbolLabels(symbolTitleFormatIndex).Title, StringTable.ReadString(50526), FormKind)
+					AxisHelper.EditTextFormat(DefaultsButton, MosaicPlot.Legend.SymbolLabels(symbolTitleFormatIndex).Title, StringTable.ReadString(50526), FormKind)
 				Case HintButton.Name
 					_currentActionCode = 42
 					symbolTitleIndex = _sLabIndexMap(CheckedListBox28.SelectedIndex + 1)
@@ -268,7 +268,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
 					PlotFormFactory.ShowAxisExtendDialog(MosaicPlot.Meta, StringTable.ReadString(51528), FormKind)
 				Case Button24.Name
 					_currentActionCode = 321
-					AxisHelper.ShowTextFormatDialog(Button24, MosaicPlot.Labs.Comments(CheckedListBox5.SelectedIndex + 1), StringTable.ReadString(51897), FormKind)
+					AxisHelper.EditTextFormat(Button24, MosaicPlot.Labs.Comments(CheckedListBox5.SelectedIndex + 1), StringTable.ReadString(51897), FormKind)
 				Case ResetButton2.Name
 					_currentActionCode = 561
 					' The dialog caption names bars or dots to match the current BarOrDot mode;

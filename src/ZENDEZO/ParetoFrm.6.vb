@@ -84,55 +84,55 @@ Partial Public NotInheritable Class ParetoFrm
             Case ParetoButton01.Name : CurrentStep = 118
                 AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48244), _barChart.Legend.Label2, CInt(FormKind))
             Case RefreshButton.Name : CurrentStep = 1
-                AxisHelper.EditFont(RefreshButton, _barChart.Labs.Title1(2), StringTable.ReadString(48287), CInt(FormKind))
+                AxisHelper.EditTextFormat(RefreshButton, _barChart.Labs.Title1(2), StringTable.ReadString(48287), CInt(FormKind))
             Case Button02.Name : CurrentStep = 2
-                AxisHelper.EditFont(Button02, _barChart.Labs.Title2(2), StringTable.ReadString(48354), CInt(FormKind))
+                AxisHelper.EditTextFormat(Button02, _barChart.Labs.Title2(2), StringTable.ReadString(48354), CInt(FormKind))
             Case Button032.Name : CurrentStep = 3
-                AxisHelper.EditFont(Button032, _barChart.Labs.Title1(3), StringTable.ReadString(48421), CInt(FormKind))
+                AxisHelper.EditTextFormat(Button032, _barChart.Labs.Title1(3), StringTable.ReadString(48421), CInt(FormKind))
             Case Button01.Name : CurrentStep = 4
-                AxisHelper.EditFont(Button01, _barChart.Labs.Title2(3), StringTable.ReadString(48494), CInt(FormKind))
+                AxisHelper.EditTextFormat(Button01, _barChart.Labs.Title2(3), StringTable.ReadString(48494), CInt(FormKind))
             Case ButtonNc.Name : CurrentStep = 5
-                AxisHelper.EditFont(ButtonNc, _barChart.Labs.Title1(0), StringTable.ReadString(48567), CInt(FormKind))
+                AxisHelper.EditTextFormat(ButtonNc, _barChart.Labs.Title1(0), StringTable.ReadString(48567), CInt(FormKind))
             Case Button26.Name : CurrentStep = 6
-                AxisHelper.EditFont(Button26, _barChart.Labs.Title2(0), StringTable.ReadString(48636), CInt(FormKind))
+                AxisHelper.EditTextFormat(Button26, _barChart.Labs.Title2(0), StringTable.ReadString(48636), CInt(FormKind))
             Case Button24.Name : CurrentStep = 7
-                AxisHelper.EditFont(Button24, _barChart.Labs.Title1(1), StringTable.ReadString(48705), CInt(FormKind))
+                AxisHelper.EditTextFormat(Button24, _barChart.Labs.Title1(1), StringTable.ReadString(48705), CInt(FormKind))
             Case Button22.Name : CurrentStep = 8
-                AxisHelper.EditFont(Button22, _barChart.Labs.Title2(1), StringTable.ReadString(48776), CInt(FormKind))
+                AxisHelper.EditTextFormat(Button22, _barChart.Labs.Title2(1), StringTable.ReadString(48776), CInt(FormKind))
             Case PrintButton.Name : CurrentStep = 9
-                AxisHelper.EditFont(PrintButton, _barChart.Legend.Label, StringTable.ReadString(48847), CInt(FormKind))
+                AxisHelper.EditTextFormat(PrintButton, _barChart.Legend.Label, StringTable.ReadString(48847), CInt(FormKind))
             Case ParetoButton02.Name : CurrentStep = 34
-                AxisHelper.EditFont(ParetoButton02, _barChart.Legend.Label2, StringTable.ReadString(48910), CInt(FormKind))
+                AxisHelper.EditTextFormat(ParetoButton02, _barChart.Legend.Label2, StringTable.ReadString(48910), CInt(FormKind))
             Case Button09.Name : CurrentStep = 10
-                AxisHelper.EditFont(Button09, _barChart.Axis(0).Ref.Label, StringTable.ReadString(48973), CInt(FormKind))
+                AxisHelper.EditTextFormat(Button09, _barChart.Axis(0).Ref.Label, StringTable.ReadString(48973), CInt(FormKind))
             Case ButtonNC4.Name : CurrentStep = 51
-                AxisHelper.EditFont(ButtonNC4, _barChart.DataLabelPct, StringTable.ReadString(298149), CInt(FormKind))
+                AxisHelper.EditTextFormat(ButtonNC4, _barChart.DataLabelPct, StringTable.ReadString(298149), CInt(FormKind))
             Case ButtonNC3.Name : CurrentStep = 52
                 Dim N As Integer
                 If _barChart.PD.Orientation = 0 Then N = 12 Else N = 10
                 AxisHelper.EditTextLine(0, N, StringTable.ReadString(298220), _barChart.DataLabelPct, CInt(FormKind))
             Case ButtonNC2.Name : CurrentStep = 61
-                AxisHelper.EditFont(ButtonNC2, _barChart.DataLabel, StringTable.ReadString(52164), CInt(FormKind))
+                AxisHelper.EditTextFormat(ButtonNC2, _barChart.DataLabel, StringTable.ReadString(52164), CInt(FormKind))
             Case ButtonNC1.Name : CurrentStep = 62
                 Dim N As Integer
                 If _barChart.PD.Orientation = 0 Then N = 12 Else N = 10
                 AxisHelper.EditTextLine(0, N, StringTable.ReadString(52229), _barChart.DataLabel, CInt(FormKind))
             Case Button15.Name : CurrentStep = 11
-                AxisHelper.EditFont(Button15, _barChart.Axis(1).Ref.Label, StringTable.ReadString(49048), CInt(FormKind))
+                AxisHelper.EditTextFormat(Button15, _barChart.Axis(1).Ref.Label, StringTable.ReadString(49048), CInt(FormKind))
             Case Button17.Name : CurrentStep = 12
-                AxisHelper.EditFont(Button17, _barChart.Axis(2).Ref.Label, StringTable.ReadString(49125), CInt(FormKind))
+                AxisHelper.EditTextFormat(Button17, _barChart.Axis(2).Ref.Label, StringTable.ReadString(49125), CInt(FormKind))
             Case Button102.Name : CurrentStep = 13
-                AxisHelper.EditFont(Button102, _barChart.Axis(3).Ref.Label, StringTable.ReadString(49198), CInt(FormKind))
+                AxisHelper.EditTextFormat(Button102, _barChart.Axis(3).Ref.Label, StringTable.ReadString(49198), CInt(FormKind))
             Case Button042.Name : CurrentStep = 14
-                AxisHelper.EditFont(Button042, _barChart.Axis(0).Label, StringTable.ReadString(87381), CInt(FormKind))
+                AxisHelper.EditTextFormat(Button042, _barChart.Axis(0).Label, StringTable.ReadString(87381), CInt(FormKind))
             Case Button13.Name : CurrentStep = 15
-                AxisHelper.EditFont(Button13, _barChart.Axis(1).Label, StringTable.ReadString(87488), CInt(FormKind))
+                AxisHelper.EditTextFormat(Button13, _barChart.Axis(1).Label, StringTable.ReadString(87488), CInt(FormKind))
             Case Button05.Name : CurrentStep = 16
-                AxisHelper.EditFont(Button05, _barChart.Axis(2).Label, StringTable.ReadString(87595), CInt(FormKind))
+                AxisHelper.EditTextFormat(Button05, _barChart.Axis(2).Label, StringTable.ReadString(87595), CInt(FormKind))
             Case Button11.Name : CurrentStep = 17
-                AxisHelper.EditFont(Button11, _barChart.Axis(3).Label, StringTable.ReadString(87698), CInt(FormKind))
+                AxisHelper.EditTextFormat(Button11, _barChart.Axis(3).Label, StringTable.ReadString(87698), CInt(FormKind))
             Case Button62.Name : CurrentStep = 18
-                AxisHelper.EditFont(Button62, _barChart.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), CInt(FormKind))
+                AxisHelper.EditTextFormat(Button62, _barChart.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), CInt(FormKind))
             Case Button013.Name : CurrentStep = 19
                 AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), _barChart.Legend.GroupLabels(0).TxT, CInt(FormKind))
             Case Button7.Name : CurrentStep = 20
@@ -142,24 +142,24 @@ Partial Public NotInheritable Class ParetoFrm
                 AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & Num.ToString() & StringTable.ReadString(49740), _barChart.Legend.GroupLabels(Num).TxT, CInt(FormKind))
             Case Button12.Name : CurrentStep = 21
                 Dim Num As Integer = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1)
-                AxisHelper.EditFont(Button12, _barChart.Legend.GroupLabels(Num).TxT, StringTable.ReadString(49713) & Num.ToString() & StringTable.ReadString(49767), CInt(FormKind))
+                AxisHelper.EditTextFormat(Button12, _barChart.Legend.GroupLabels(Num).TxT, StringTable.ReadString(49713) & Num.ToString() & StringTable.ReadString(49767), CInt(FormKind))
             Case Button033.Name : CurrentStep = 26
-                AxisHelper.EditFont(Button033, _barChart.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), CInt(FormKind))
+                AxisHelper.EditTextFormat(Button033, _barChart.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), CInt(FormKind))
             Case Button07.Name : CurrentStep = 27
                 ' _intArray4 maps the ParetoCheckedList02 position to the VLab entry to edit.
                 Dim Num As Integer = _intArray4(ParetoCheckedList02.SelectedIndex + 1)
-                AxisHelper.EditFont(Button07, _barChart.Legend.ValueLabels2(Num).TxT, StringTable.ReadString(50023) & Num.ToString() & StringTable.ReadString(49767), CInt(FormKind))
+                AxisHelper.EditTextFormat(Button07, _barChart.Legend.ValueLabels2(Num).TxT, StringTable.ReadString(50023) & Num.ToString() & StringTable.ReadString(49767), CInt(FormKind))
             Case Button022.Name : CurrentStep = 28
                 AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), _barChart.Legend.ValueLabels2(0).TxT, CInt(FormKind))
             Case Button063.Name : CurrentStep = 29
                 Dim Num As Integer = _intArray4(ParetoCheckedList02.SelectedIndex + 1)
                 AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & Num.ToString() & StringTable.ReadString(49740), _barChart.Legend.ValueLabels2(Num).TxT, CInt(FormKind))
             Case Button053.Name : CurrentStep = 30
-                AxisHelper.EditFont(Button053, _barChart.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), CInt(FormKind))
+                AxisHelper.EditTextFormat(Button053, _barChart.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), CInt(FormKind))
             Case Button093.Name : CurrentStep = 31
                 ' _intArray3 maps the ParetoCheckedList01 position to the SLab entry to edit.
                 Dim Numb As Integer = _intArray3(ParetoCheckedList01.SelectedIndex + 1)
-                AxisHelper.EditFont(Button093, _barChart.Legend.SymbolLabels(Numb).TxT, StringTable.ReadString(50216) & Numb.ToString() & StringTable.ReadString(49767), CInt(FormKind))
+                AxisHelper.EditTextFormat(Button093, _barChart.Legend.SymbolLabels(Numb).TxT, StringTable.ReadString(50216) & Numb.ToString() & StringTable.ReadString(49767), CInt(FormKind))
             Case Button04.Name : CurrentStep = 32
                 AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), _barChart.Legend.SymbolLabels(0).TxT, CInt(FormKind))
             Case Button082.Name : CurrentStep = 33
@@ -167,19 +167,19 @@ Partial Public NotInheritable Class ParetoFrm
                 AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & Numb.ToString() & StringTable.ReadString(49740), _barChart.Legend.SymbolLabels(Numb).TxT, CInt(FormKind))
             Case ParetoButton04.Name : CurrentStep = 35
                 Dim Num As Integer = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1)
-                AxisHelper.EditFont(ParetoButton04, _barChart.Legend.GroupLabels(Num).Title, StringTable.ReadString(50322), CInt(FormKind))
+                AxisHelper.EditTextFormat(ParetoButton04, _barChart.Legend.GroupLabels(Num).Title, StringTable.ReadString(50322), CInt(FormKind))
             Case ParetoButton03.Name : CurrentStep = 36
                 Dim Num As Integer = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1)
                 AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & Num.ToString() & StringTable.ReadString(50403), _barChart.Legend.GroupLabels(Num).Title, CInt(FormKind))
             Case ParetoButton06.Name : CurrentStep = 39
                 Dim Numb As Integer = _intArray4(ParetoCheckedList02.SelectedIndex + 1)
-                AxisHelper.EditFont(ParetoButton06, _barChart.Legend.ValueLabels2(Numb).Title, StringTable.ReadString(50526), CInt(FormKind))
+                AxisHelper.EditTextFormat(ParetoButton06, _barChart.Legend.ValueLabels2(Numb).Title, StringTable.ReadString(50526), CInt(FormKind))
             Case ParetoButton05.Name : CurrentStep = 40
                 Dim Numb As Integer = _intArray4(ParetoCheckedList02.SelectedIndex + 1)
                 AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) & Numb.ToString() & StringTable.ReadString(50403), _barChart.Legend.ValueLabels2(Numb).Title, CInt(FormKind))
             Case ParetoButton08.Name : CurrentStep = 41
                 Dim Numb As Integer = _intArray3(ParetoCheckedList01.SelectedIndex + 1)
-                AxisHelper.EditFont(ParetoButton08, _barChart.Legend.SymbolLabels(Numb).Title, StringTable.ReadString(50526), CInt(FormKind))
+                AxisHelper.EditTextFormat(ParetoButton08, _barChart.Legend.SymbolLabels(Numb).Title, StringTable.ReadString(50526), CInt(FormKind))
             Case ParetoButton07.Name : CurrentStep = 42
                 Dim Numb As Integer = _intArray3(ParetoCheckedList01.SelectedIndex + 1)
                 AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & Numb.ToString() & StringTable.ReadString(50403), _barChart.Legend.SymbolLabels(Numb).Title, CInt(FormKind))
@@ -220,7 +220,7 @@ Partial Public NotInheritable Class ParetoFrm
                 PlotFormFactory.ShowAxisExtendDialog(_barChart.Meta, StringTable.ReadString(51528), CInt(FormKind))
             Case Button4.Name : CurrentStep = 321
                 ' Comments are indexed straight from the list position, with no order map.
-                AxisHelper.EditFont(Button4, _barChart.Labs.Comments(ParetoCheckedList06.SelectedIndex + 1), StringTable.ReadString(51897), CInt(FormKind))
+                AxisHelper.EditTextFormat(Button4, _barChart.Labs.Comments(ParetoCheckedList06.SelectedIndex + 1), StringTable.ReadString(51897), CInt(FormKind))
             Case CancelButton.Name : CurrentStep = 557
                 AxisHelper.ShowLineFormDialog(StringTable.ReadString(78149), _barChart.BarS.Border.Line, _barChart.BarS.Border.LineAddEnds, CInt(FormKind))
             Case ResetButton2.Name : CurrentStep = 559

@@ -107,98 +107,98 @@ Namespace ZENDEZO
                     Case GetButton032().Name
                         _currentCode = 1
                         Btn = GetButton032()
-                        AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title1(2), StringTable.ReadString(48287), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Labs.Title1(2), StringTable.ReadString(48287), _dialogMode)
                         SetButton032(DirectCast(Btn, ButtonNC))
                     Case GetButton05().Name
                         _currentCode = 2
                         Btn = GetButton05()
-                        AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title2(2), StringTable.ReadString(48354), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Labs.Title2(2), StringTable.ReadString(48354), _dialogMode)
                         SetButton052(DirectCast(Btn, ButtonNC))
                     Case GetButton062().Name
                         _currentCode = 3
                         Btn = GetButton062()
-                        AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title1(3), StringTable.ReadString(48421), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Labs.Title1(3), StringTable.ReadString(48421), _dialogMode)
                         SetButton062(DirectCast(Btn, ButtonNC))
                     Case GetButton04().Name
                         _currentCode = 4
                         Btn = GetButton04()
-                        AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title2(3), StringTable.ReadString(48494), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Labs.Title2(3), StringTable.ReadString(48494), _dialogMode)
                         SetButton042(DirectCast(Btn, ButtonNC))
                     Case GetButton152().Name
                         _currentCode = 5
                         Btn = GetButton152()
-                        AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title1(0), StringTable.ReadString(48567), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Labs.Title1(0), StringTable.ReadString(48567), _dialogMode)
                         SetButton152(DirectCast(Btn, ButtonNC))
                     Case GetButton133().Name
                         _currentCode = 6
                         Btn = GetButton133()
-                        AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title2(0), StringTable.ReadString(48636), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Labs.Title2(0), StringTable.ReadString(48636), _dialogMode)
                         SetButton132(DirectCast(Btn, ButtonNC))
                     Case GetButton11().Name
                         _currentCode = 7
                         Btn = GetButton11()
-                        AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title1(1), StringTable.ReadString(48705), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Labs.Title1(1), StringTable.ReadString(48705), _dialogMode)
                         SetButton113(DirectCast(Btn, ButtonNC))
                     Case GetButton9().Name
                         _currentCode = 8
                         Btn = GetButton9()
-                        AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title2(1), StringTable.ReadString(48776), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Labs.Title2(1), StringTable.ReadString(48776), _dialogMode)
                         SetButton9(DirectCast(Btn, ButtonNC))
                     Case GetButton022().Name
                         _currentCode = 9
                         Btn = GetButton022()
-                        AxisHelper.EditTextButton(Btn, _pieChart.Legend.Label, StringTable.ReadString(48847), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Legend.Label, StringTable.ReadString(48847), _dialogMode)
                         SetButton022(DirectCast(Btn, ButtonNC))
                     Case GetButton2().Name
                         _currentCode = 34
                         Btn = GetButton2()
-                        AxisHelper.EditTextButton(Btn, _pieChart.Legend.Label2, StringTable.ReadString(48910), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Legend.Label2, StringTable.ReadString(48910), _dialogMode)
                         SetButton2(DirectCast(Btn, ButtonNC))
                     Case GetButton13().Name
                         _currentCode = 10
                         Btn = GetButton13()
-                        AxisHelper.EditTextButton(Btn, _pieChart.Axis(0).Ref.Label, StringTable.ReadString(48973), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Axis(0).Ref.Label, StringTable.ReadString(48973), _dialogMode)
                         SetButton133(DirectCast(Btn, ButtonNC))
                     Case GetButton15().Name
                         _currentCode = 11
                         Btn = GetButton15()
-                        AxisHelper.EditTextButton(Btn, _pieChart.Axis(1).Ref.Label, StringTable.ReadString(49048), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Axis(1).Ref.Label, StringTable.ReadString(49048), _dialogMode)
                         SetButton1(DirectCast(Btn, ButtonNC))
                     Case GetButton3().Name
                         _currentCode = 12
                         Btn = GetButton3()
-                        AxisHelper.EditTextButton(Btn, _pieChart.Axis(2).Ref.Label, StringTable.ReadString(49125), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Axis(2).Ref.Label, StringTable.ReadString(49125), _dialogMode)
                         SetButton3(DirectCast(Btn, ButtonNC))
                     Case GetButton142().Name
                         _currentCode = 13
                         Btn = GetButton142()
-                        AxisHelper.EditTextButton(Btn, _pieChart.Axis(3).Ref.Label, StringTable.ReadString(49198), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Axis(3).Ref.Label, StringTable.ReadString(49198), _dialogMode)
                         SetButton143(DirectCast(Btn, ButtonNC))
                     Case GetButton072().Name
                         _currentCode = 14
                         Btn = GetButton072()
-                        AxisHelper.EditTextButton(Btn, _pieChart.Axis(0).Label, StringTable.ReadString(49277), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Axis(0).Label, StringTable.ReadString(49277), _dialogMode)
                         SetButton07(DirectCast(Btn, ButtonNC))
                     Case GetButton132().Name
                         _currentCode = 15
                         Btn = GetButton132()
-                        AxisHelper.EditTextButton(Btn, _pieChart.Axis(1).Label, StringTable.ReadString(49352), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Axis(1).Label, StringTable.ReadString(49352), _dialogMode)
                         SetButton13(DirectCast(Btn, ButtonNC))
                     Case GetButton08().Name
                         _currentCode = 16
                         Btn = GetButton08()
-                        AxisHelper.EditTextButton(Btn, _pieChart.Axis(2).Label, StringTable.ReadString(49429), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Axis(2).Label, StringTable.ReadString(49429), _dialogMode)
                         SetButton082(DirectCast(Btn, ButtonNC))
                     Case GetButton112().Name
                         _currentCode = 17
                         Btn = GetButton112()
-                        AxisHelper.EditTextButton(Btn, _pieChart.Axis(3).Label, StringTable.ReadString(49502), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Axis(3).Label, StringTable.ReadString(49502), _dialogMode)
                         SetButton11(DirectCast(Btn, ButtonNC))
                     ' ButtonFive is a field and is edited in place, so it has no setter
                     ' write-back.
                     Case ButtonFive.Name
                         _currentCode = 18
-                        AxisHelper.EditTextButton(ButtonFive, _pieChart.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), _dialogMode)
+                        AxisHelper.EditTextFormat(ButtonFive, _pieChart.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), _dialogMode)
                     ' Index 0 of each pie label list (outside labels, values, percents) holds the
                     ' entry edited by these three buttons.
                     Case GetButtonSlot52().Name
@@ -230,7 +230,7 @@ Namespace ZENDEZO
                         _currentCode = 21
                         Dim GroupPos As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12().SelectedIndex + 1)
                         Btn = GetButtonMain()
-                        AxisHelper.EditTextButton(Btn, _pieChart.Legend.GroupLabels(GroupPos).TxT, StringTable.ReadString(49713) & GroupPos.ToString() & StringTable.ReadString(49767), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Legend.GroupLabels(GroupPos).TxT, StringTable.ReadString(49713) & GroupPos.ToString() & StringTable.ReadString(49767), _dialogMode)
                         SetButtonMain(DirectCast(Btn, ButtonNC))
                     Case GetButton6().Name
                         _currentCode = 821
@@ -258,7 +258,7 @@ Namespace ZENDEZO
                         _currentCode = 35
                         Dim GroupPos As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12().SelectedIndex + 1)
                         Btn = GetButtonNC32()
-                        AxisHelper.EditTextButton(Btn, _pieChart.Legend.GroupLabels(GroupPos).Title, StringTable.ReadString(50322), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Legend.GroupLabels(GroupPos).Title, StringTable.ReadString(50322), _dialogMode)
                         SetButtonNC33(DirectCast(Btn, ButtonNC))
                     Case GetButtonNC30().Name
                         _currentCode = 36
@@ -324,7 +324,7 @@ Namespace ZENDEZO
                     Case ButtonThree.Name
                         _currentCode = 321
                         ' The comment edited is the one at the selected row + 1.
-                        AxisHelper.EditTextButton(ButtonThree, _pieChart.Labs.Comments(GetCheckedListBox20().SelectedIndex + 1), StringTable.ReadString(51897), _dialogMode)
+                        AxisHelper.EditTextFormat(ButtonThree, _pieChart.Labs.Comments(GetCheckedListBox20().SelectedIndex + 1), StringTable.ReadString(51897), _dialogMode)
                     Case GetBtnValueFormat().Name
                         _currentCode = 322
                         AxisHelper.EditNumberFormat(StringTable.ReadString(314153), _pieChart.LegendLabelsValues.LabelFormat, _dialogMode)

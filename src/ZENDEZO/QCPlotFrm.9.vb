@@ -85,61 +85,61 @@ Partial Public NotInheritable Class QCPlotFrm
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48244), Plot.Legend.Label2, LineVariant)
                 Case Button06.Name
                     HelpContextId = 1
-                    AxisHelper.EditTextButton(Button06, Plot.Labs.Title1(2), StringTable.ReadString(48287), LineVariant)
+                    AxisHelper.EditTextFormat(Button06, Plot.Labs.Title1(2), StringTable.ReadString(48287), LineVariant)
                 Case Button10.Name
                     HelpContextId = 2
-                    AxisHelper.EditTextButton(Button10, Plot.Labs.Title2(2), StringTable.ReadString(48354), LineVariant)
+                    AxisHelper.EditTextFormat(Button10, Plot.Labs.Title2(2), StringTable.ReadString(48354), LineVariant)
                 Case Button18.Name
                     HelpContextId = 3
-                    AxisHelper.EditTextButton(Button18, Plot.Labs.Title1(3), StringTable.ReadString(48421), LineVariant)
+                    AxisHelper.EditTextFormat(Button18, Plot.Labs.Title1(3), StringTable.ReadString(48421), LineVariant)
                 Case Button09.Name
                     HelpContextId = 4
-                    AxisHelper.EditTextButton(Button09, Plot.Labs.Title2(3), StringTable.ReadString(48494), LineVariant)
+                    AxisHelper.EditTextFormat(Button09, Plot.Labs.Title2(3), StringTable.ReadString(48494), LineVariant)
                 Case NcButton19.Name
                     HelpContextId = 5
-                    AxisHelper.EditTextButton(NcButton19, Plot.Labs.Title1(0), StringTable.ReadString(48567), LineVariant)
+                    AxisHelper.EditTextFormat(NcButton19, Plot.Labs.Title1(0), StringTable.ReadString(48567), LineVariant)
                 Case NcButton16.Name
                     HelpContextId = 6
-                    AxisHelper.EditTextButton(NcButton16, Plot.Labs.Title2(0), StringTable.ReadString(48636), LineVariant)
+                    AxisHelper.EditTextFormat(NcButton16, Plot.Labs.Title2(0), StringTable.ReadString(48636), LineVariant)
                 Case NcButton11.Name
                     HelpContextId = 7
-                    AxisHelper.EditTextButton(NcButton11, Plot.Labs.Title1(1), StringTable.ReadString(48705), LineVariant)
+                    AxisHelper.EditTextFormat(NcButton11, Plot.Labs.Title1(1), StringTable.ReadString(48705), LineVariant)
                 Case NcButton08.Name
                     HelpContextId = 8
-                    AxisHelper.EditTextButton(NcButton08, Plot.Labs.Title2(1), StringTable.ReadString(48776), LineVariant)
+                    AxisHelper.EditTextFormat(NcButton08, Plot.Labs.Title2(1), StringTable.ReadString(48776), LineVariant)
                 Case Button05.Name
                     HelpContextId = 9
-                    AxisHelper.EditTextButton(Button05, Plot.Legend.Label, StringTable.ReadString(48847), LineVariant)
+                    AxisHelper.EditTextFormat(Button05, Plot.Legend.Label, StringTable.ReadString(48847), LineVariant)
                 Case ButtonNC2.Name
                     HelpContextId = 34
-                    AxisHelper.EditTextButton(ButtonNC2, Plot.Legend.Label2, StringTable.ReadString(48910), LineVariant)
+                    AxisHelper.EditTextFormat(ButtonNC2, Plot.Legend.Label2, StringTable.ReadString(48910), LineVariant)
                 Case Button44.Name
                     HelpContextId = 10
-                    AxisHelper.EditTextButton(Button44, Plot.Axis(0).Ref.Label, StringTable.ReadString(48973), LineVariant)
+                    AxisHelper.EditTextFormat(Button44, Plot.Axis(0).Ref.Label, StringTable.ReadString(48973), LineVariant)
                 Case OptY31.Name
                     HelpContextId = 11
-                    AxisHelper.EditTextButton(OptY31, Plot.Axis(1).Ref.Label, StringTable.ReadString(49048), LineVariant)
+                    AxisHelper.EditTextFormat(OptY31, Plot.Axis(1).Ref.Label, StringTable.ReadString(49048), LineVariant)
                 Case NcButton01.Name
                     HelpContextId = 12
-                    AxisHelper.EditTextButton(NcButton01, Plot.Axis(2).Ref.Label, StringTable.ReadString(49125), LineVariant)
+                    AxisHelper.EditTextFormat(NcButton01, Plot.Axis(2).Ref.Label, StringTable.ReadString(49125), LineVariant)
                 Case Button45.Name
                     HelpContextId = 13
-                    AxisHelper.EditTextButton(Button45, Plot.Axis(3).Ref.Label, StringTable.ReadString(49198), LineVariant)
+                    AxisHelper.EditTextFormat(Button45, Plot.Axis(3).Ref.Label, StringTable.ReadString(49198), LineVariant)
                 Case Button30.Name
                     HelpContextId = 14
-                    AxisHelper.EditTextButton(Button30, Plot.Axis(0).Label, StringTable.ReadString(49277), LineVariant)
+                    AxisHelper.EditTextFormat(Button30, Plot.Axis(0).Label, StringTable.ReadString(49277), LineVariant)
                 Case OptGL33.Name
                     HelpContextId = 15
-                    AxisHelper.EditTextButton(OptGL33, Plot.Axis(1).Label, StringTable.ReadString(49352), LineVariant)
+                    AxisHelper.EditTextFormat(OptGL33, Plot.Axis(1).Label, StringTable.ReadString(49352), LineVariant)
                 Case Button32.Name
                     HelpContextId = 16
-                    AxisHelper.EditTextButton(Button32, Plot.Axis(2).Label, StringTable.ReadString(49429), LineVariant)
+                    AxisHelper.EditTextFormat(Button32, Plot.Axis(2).Label, StringTable.ReadString(49429), LineVariant)
                 Case OptGL43.Name
                     HelpContextId = 17
-                    AxisHelper.EditTextButton(OptGL43, Plot.Axis(3).Label, StringTable.ReadString(49502), LineVariant)
+                    AxisHelper.EditTextFormat(OptGL43, Plot.Axis(3).Label, StringTable.ReadString(49502), LineVariant)
                 Case Button64.Name
                     HelpContextId = 18
-                    AxisHelper.EditTextButton(Button64, Plot.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), LineVariant)
+                    AxisHelper.EditTextFormat(Button64, Plot.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), LineVariant)
                 Case ButtonNcText1.Name
                     HelpContextId = 19
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), Plot.Legend.GroupLabels(0).TxT, LineVariant)
@@ -153,16 +153,16 @@ Partial Public NotInheritable Class QCPlotFrm
                 Case Button15.Name
                     HelpContextId = 21
                     GroupIdx = Plot.Legend.GroupOrder(CheckedListTwo.SelectedIndex + 1)
-                    AxisHelper.EditTextButton(Button15, Plot.Legend.GroupLabels(GroupIdx).TxT, StringTable.ReadString(49713) & GroupIdx.ToString & StringTable.ReadString(49767), LineVariant)
+                    AxisHelper.EditTextFormat(Button15, Plot.Legend.GroupLabels(GroupIdx).TxT, StringTable.ReadString(49713) & GroupIdx.ToString & StringTable.ReadString(49767), LineVariant)
                 Case ButtonNc3.Name
                     HelpContextId = 22
-                    AxisHelper.EditTextButton(ButtonNc3, Plot.Legend.TextLabels(0).TxT, StringTable.ReadString(111643), LineVariant)
+                    AxisHelper.EditTextFormat(ButtonNc3, Plot.Legend.TextLabels(0).TxT, StringTable.ReadString(111643), LineVariant)
                 Case ButtonNc5.Name
                     HelpContextId = 23
                     ' _labelIndexMap turns a CheckedListBox1 position + 1 into a TLab slot, the
                     ' same way GroupOrder does for groups.
                     TextIdx = _labelIndexMap(CheckedListBox1.SelectedIndex + 1)
-                    AxisHelper.EditTextButton(ButtonNc5, Plot.Legend.TextLabels(TextIdx).TxT, StringTable.ReadString(111712), LineVariant)
+                    AxisHelper.EditTextFormat(ButtonNc5, Plot.Legend.TextLabels(TextIdx).TxT, StringTable.ReadString(111712), LineVariant)
                 Case ButtonNcText2.Name
                     HelpContextId = 24
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(324753), Plot.Legend.TextLabels(0).TxT, LineVariant)
@@ -172,13 +172,13 @@ Partial Public NotInheritable Class QCPlotFrm
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(111834), Plot.Legend.TextLabels(TextIdx).TxT, LineVariant)
                 Case ButtonNc7.Name
                     HelpContextId = 26
-                    AxisHelper.EditTextButton(ButtonNc7, Plot.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), LineVariant)
+                    AxisHelper.EditTextFormat(ButtonNc7, Plot.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), LineVariant)
                 Case ButtonNC6.Name
                     HelpContextId = 27
                     ' _vLabIndexes turns a CheckedListOne position + 1 into a VLab slot. The slot
                     ' number also goes into the editor caption.
                     ValueIdx = _vLabIndexes(CheckedListOne.SelectedIndex + 1)
-                    AxisHelper.EditTextButton(ButtonNC6, Plot.Legend.ValueLabels2(ValueIdx).TxT, StringTable.ReadString(50023) & ValueIdx.ToString & StringTable.ReadString(49767), LineVariant)
+                    AxisHelper.EditTextFormat(ButtonNC6, Plot.Legend.ValueLabels2(ValueIdx).TxT, StringTable.ReadString(50023) & ValueIdx.ToString & StringTable.ReadString(49767), LineVariant)
                 Case ButtonNcText6.Name
                     HelpContextId = 28
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), Plot.Legend.ValueLabels2(0).TxT, LineVariant)
@@ -188,12 +188,12 @@ Partial Public NotInheritable Class QCPlotFrm
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & ValueIdx.ToString & StringTable.ReadString(49740), Plot.Legend.ValueLabels2(ValueIdx).TxT, LineVariant)
                 Case ButtonNC22.Name
                     HelpContextId = 30
-                    AxisHelper.EditTextButton(ButtonNC22, Plot.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), LineVariant)
+                    AxisHelper.EditTextFormat(ButtonNC22, Plot.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), LineVariant)
                 Case ButtonNC10.Name
                     HelpContextId = 31
                     ' _sLabIndexes turns a CheckedListBox2 position + 1 into an SLab slot.
                     SymbolIdx = _sLabIndexes(CheckedListBox2.SelectedIndex + 1)
-                    AxisHelper.EditTextButton(ButtonNC10, Plot.Legend.SymbolLabels(SymbolIdx).TxT, StringTable.ReadString(50216) & SymbolIdx.ToString & StringTable.ReadString(49767), LineVariant)
+                    AxisHelper.EditTextFormat(ButtonNC10, Plot.Legend.SymbolLabels(SymbolIdx).TxT, StringTable.ReadString(50216) & SymbolIdx.ToString & StringTable.ReadString(49767), LineVariant)
                 Case ButtonNcText8.Name
                     HelpContextId = 32
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), Plot.Legend.SymbolLabels(0).TxT, LineVariant)
@@ -204,7 +204,7 @@ Partial Public NotInheritable Class QCPlotFrm
                 Case Button22.Name
                     HelpContextId = 35
                     GroupIdx = Plot.Legend.GroupOrder(CheckedListTwo.SelectedIndex + 1)
-                    AxisHelper.EditTextButton(Button22, Plot.Legend.GroupLabels(GroupIdx).Title, StringTable.ReadString(50322), LineVariant)
+                    AxisHelper.EditTextFormat(Button22, Plot.Legend.GroupLabels(GroupIdx).Title, StringTable.ReadString(50322), LineVariant)
                 Case Button13.Name
                     HelpContextId = 36
                     GroupIdx = Plot.Legend.GroupOrder(CheckedListTwo.SelectedIndex + 1)
@@ -212,7 +212,7 @@ Partial Public NotInheritable Class QCPlotFrm
                 Case Button46.Name
                     HelpContextId = 37
                     TextIdx = _labelIndexMap(CheckedListBox1.SelectedIndex + 1)
-                    AxisHelper.EditTextButton(Button46, Plot.Legend.TextLabels(TextIdx).Title, StringTable.ReadString(50430), LineVariant)
+                    AxisHelper.EditTextFormat(Button46, Plot.Legend.TextLabels(TextIdx).Title, StringTable.ReadString(50430), LineVariant)
                 Case Button34.Name
                     HelpContextId = 38
                     TextIdx = _labelIndexMap(CheckedListBox1.SelectedIndex + 1)
@@ -220,7 +220,7 @@ Partial Public NotInheritable Class QCPlotFrm
                 Case Button62.Name
                     HelpContextId = 39
                     ValueIdx = _vLabIndexes(CheckedListOne.SelectedIndex + 1)
-                    AxisHelper.EditTextButton(Button62, Plot.Legend.ValueLabels2(ValueIdx).Title, StringTable.ReadString(50526), LineVariant)
+                    AxisHelper.EditTextFormat(Button62, Plot.Legend.ValueLabels2(ValueIdx).Title, StringTable.ReadString(50526), LineVariant)
                 Case Button5.Name
                     HelpContextId = 40
                     ValueIdx = _vLabIndexes(CheckedListOne.SelectedIndex + 1)
@@ -228,7 +228,7 @@ Partial Public NotInheritable Class QCPlotFrm
                 Case Button82.Name
                     HelpContextId = 41
                     SymbolIdx = _sLabIndexes(CheckedListBox2.SelectedIndex + 1)
-                    AxisHelper.EditTextButton(Button82, Plot.Legend.SymbolLabels(SymbolIdx).Title, StringTable.ReadString(50526), LineVariant)
+                    AxisHelper.EditTextFormat(Button82, Plot.Legend.SymbolLabels(SymbolIdx).Title, StringTable.ReadString(50526), LineVariant)
                 Case Button73.Name
                     HelpContextId = 42
                     SymbolIdx = _sLabIndexes(CheckedListBox2.SelectedIndex + 1)
@@ -291,7 +291,7 @@ Partial Public NotInheritable Class QCPlotFrm
                     HelpContextId = 321
                     ' Comment slots are indexed directly by list position + 1, with no order map
                     ' in between.
-                    AxisHelper.EditTextButton(Button4, Plot.Labs.Comments(CheckedListFive.SelectedIndex + 1), StringTable.ReadString(51897), LineVariant)
+                    AxisHelper.EditTextFormat(Button4, Plot.Labs.Comments(CheckedListFive.SelectedIndex + 1), StringTable.ReadString(51897), LineVariant)
                 Case Button23.Name
                     Plot.NumLines += 1 : ReDim Preserve Plot.Line(Plot.NumLines)
                     With Plot.Line(Plot.NumLines)
@@ -440,13 +440,13 @@ Partial Public NotInheritable Class QCPlotFrm
                     PlotRenderer3.ShiftSelectedIndexed(3, Plot.NumOrder, Plot.NumOrderDisplayed, Plot.SubOrder, ListBox2, OKClick)
                 Case Button24.Name
                     HelpContextId = 630
-                    Call AxisHelper.EditTextButton(Button24, Plot.DataLabel, StringTable.ReadString(52164), LineVariant)
+                    Call AxisHelper.EditTextFormat(Button24, Plot.DataLabel, StringTable.ReadString(52164), LineVariant)
                 Case Button14.Name
                     HelpContextId = 632
                     Call AxisHelper.EditTextLine(0, 15, StringTable.ReadString(324802), Plot.DataLabel, LineVariant)
                 Case Button1.Name
                     HelpContextId = 633
-                    Call AxisHelper.EditTextButton(Button1, Plot.LineValLabs.RefVals(0).RefValTxt, StringTable.ReadString(324837), LineVariant)
+                    Call AxisHelper.EditTextFormat(Button1, Plot.LineValLabs.RefVals(0).RefValTxt, StringTable.ReadString(324837), LineVariant)
                 Case Button35.Name
                     HelpContextId = 634
                     Call AxisHelper.EditTextLine(1, 16, StringTable.ReadString(324914), Plot.LineValLabs.RefVals(0).RefValTxt, LineVariant)
@@ -455,7 +455,7 @@ Partial Public NotInheritable Class QCPlotFrm
                     Call AxisHelper.EditNumberFormat(StringTable.ReadString(324963), Plot.LineValLabs.Format, LineVariant)
                 Case Button6.Name
                     HelpContextId = 636
-                    Call AxisHelper.EditTextButton(Button6, Plot.DataPointLabel, StringTable.ReadString(324998), LineVariant)
+                    Call AxisHelper.EditTextFormat(Button6, Plot.DataPointLabel, StringTable.ReadString(324998), LineVariant)
                 Case Button53.Name
                     HelpContextId = 637
                     Call AxisHelper.EditTextLine(0, 15, StringTable.ReadString(325075), Plot.DataPointLabel, LineVariant)

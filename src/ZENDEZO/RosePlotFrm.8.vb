@@ -39,17 +39,17 @@ Namespace ZENDEZO
         Case GetButton92().Name : _legendIndexCurrent = 118 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48244), _rosePlot.Legend.Label2, _drawOrderCount)
         ' The button is passed to the editor and then stored back through its setter, so the form
         ' keeps the edited button.
-        Case GetButtonSlot026().Name : _legendIndexCurrent = 1 : editButton = GetButtonSlot026() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Labs.Title1(2), StringTable.ReadString(48287), _drawOrderCount) : SetButtonSlot027(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButtonSlot034().Name : _legendIndexCurrent = 2 : editButton = GetButtonSlot034() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Labs.Title2(2), StringTable.ReadString(48354), _drawOrderCount) : SetButtonSlot035(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButtonSlot050().Name : _legendIndexCurrent = 3 : editButton = GetButtonSlot050() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Labs.Title1(3), StringTable.ReadString(48421), _drawOrderCount) : SetButtonSlot051(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButtonSlot032().Name : _legendIndexCurrent = 4 : editButton = GetButtonSlot032() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Labs.Title2(3), StringTable.ReadString(48494), _drawOrderCount) : SetButtonSlot033(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButtonNc5().Name : _legendIndexCurrent = 5 : editButton = GetButtonNc5() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Labs.Title1(0), StringTable.ReadString(48567), _drawOrderCount) : SetButtonNc5(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButtonNc3().Name : _legendIndexCurrent = 6 : editButton = GetButtonNc3() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Labs.Title2(0), StringTable.ReadString(48636), _drawOrderCount) : SetButtonNc3(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButtonSlot108().Name : _legendIndexCurrent = 7 : editButton = GetButtonSlot108() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Labs.Title1(1), StringTable.ReadString(48705), _drawOrderCount) : SetButtonNc1(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButtonSlot102().Name : _legendIndexCurrent = 8 : editButton = GetButtonSlot102() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Labs.Title2(1), StringTable.ReadString(48776), _drawOrderCount) : SetButtonSlot103(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButtonSlot024().Name : _legendIndexCurrent = 9 : editButton = GetButtonSlot024() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.Label, StringTable.ReadString(48847), _drawOrderCount) : SetButtonSlot025(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButton96().Name : _legendIndexCurrent = 34 : editButton = GetButton96() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.Label2, StringTable.ReadString(48910), _drawOrderCount) : SetButton97(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButton05().Name : _legendIndexCurrent = 18 : editButton = GetButton05() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), _drawOrderCount) : SetButton05(DirectCast(editButton, RenlevoControls.ButtonNC))
+        Case GetButtonSlot026().Name : _legendIndexCurrent = 1 : editButton = GetButtonSlot026() : AxisHelper.EditTextFormat(editButton, _rosePlot.Labs.Title1(2), StringTable.ReadString(48287), _drawOrderCount) : SetButtonSlot027(DirectCast(editButton, RenlevoControls.ButtonNC))
+        Case GetButtonSlot034().Name : _legendIndexCurrent = 2 : editButton = GetButtonSlot034() : AxisHelper.EditTextFormat(editButton, _rosePlot.Labs.Title2(2), StringTable.ReadString(48354), _drawOrderCount) : SetButtonSlot035(DirectCast(editButton, RenlevoControls.ButtonNC))
+        Case GetButtonSlot050().Name : _legendIndexCurrent = 3 : editButton = GetButtonSlot050() : AxisHelper.EditTextFormat(editButton, _rosePlot.Labs.Title1(3), StringTable.ReadString(48421), _drawOrderCount) : SetButtonSlot051(DirectCast(editButton, RenlevoControls.ButtonNC))
+        Case GetButtonSlot032().Name : _legendIndexCurrent = 4 : editButton = GetButtonSlot032() : AxisHelper.EditTextFormat(editButton, _rosePlot.Labs.Title2(3), StringTable.ReadString(48494), _drawOrderCount) : SetButtonSlot033(DirectCast(editButton, RenlevoControls.ButtonNC))
+        Case GetButtonNc5().Name : _legendIndexCurrent = 5 : editButton = GetButtonNc5() : AxisHelper.EditTextFormat(editButton, _rosePlot.Labs.Title1(0), StringTable.ReadString(48567), _drawOrderCount) : SetButtonNc5(DirectCast(editButton, RenlevoControls.ButtonNC))
+        Case GetButtonNc3().Name : _legendIndexCurrent = 6 : editButton = GetButtonNc3() : AxisHelper.EditTextFormat(editButton, _rosePlot.Labs.Title2(0), StringTable.ReadString(48636), _drawOrderCount) : SetButtonNc3(DirectCast(editButton, RenlevoControls.ButtonNC))
+        Case GetButtonSlot108().Name : _legendIndexCurrent = 7 : editButton = GetButtonSlot108() : AxisHelper.EditTextFormat(editButton, _rosePlot.Labs.Title1(1), StringTable.ReadString(48705), _drawOrderCount) : SetButtonNc1(DirectCast(editButton, RenlevoControls.ButtonNC))
+        Case GetButtonSlot102().Name : _legendIndexCurrent = 8 : editButton = GetButtonSlot102() : AxisHelper.EditTextFormat(editButton, _rosePlot.Labs.Title2(1), StringTable.ReadString(48776), _drawOrderCount) : SetButtonSlot103(DirectCast(editButton, RenlevoControls.ButtonNC))
+        Case GetButtonSlot024().Name : _legendIndexCurrent = 9 : editButton = GetButtonSlot024() : AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.Label, StringTable.ReadString(48847), _drawOrderCount) : SetButtonSlot025(DirectCast(editButton, RenlevoControls.ButtonNC))
+        Case GetButton96().Name : _legendIndexCurrent = 34 : editButton = GetButton96() : AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.Label2, StringTable.ReadString(48910), _drawOrderCount) : SetButton97(DirectCast(editButton, RenlevoControls.ButtonNC))
+        Case GetButton05().Name : _legendIndexCurrent = 18 : editButton = GetButton05() : AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), _drawOrderCount) : SetButton05(DirectCast(editButton, RenlevoControls.ButtonNC))
         Case GetButton07().Name : _legendIndexCurrent = 19 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), _rosePlot.Legend.GroupLabels(0).TxT, _drawOrderCount)
         Case GetButton06().Name
           _legendIndexCurrent = 20
@@ -62,42 +62,42 @@ Namespace ZENDEZO
           _legendIndexCurrent = 21
           Dim groupIndex As Integer = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
           editButton = GetFirstButton()
-          AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.GroupLabels(groupIndex).TxT, StringTable.ReadString(49713) & groupIndex.ToString & StringTable.ReadString(49767), _drawOrderCount)
+          AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.GroupLabels(groupIndex).TxT, StringTable.ReadString(49713) & groupIndex.ToString & StringTable.ReadString(49767), _drawOrderCount)
           SetFirstButton(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButtonSlot28().Name : _legendIndexCurrent = 22 : editButton = GetButtonSlot28() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.TextLabels(0).TxT, StringTable.ReadString(49824) & _statusText & StringTable.ReadString(49767), _drawOrderCount) : SetButtonSlot28(DirectCast(editButton, RenlevoControls.ButtonNC))
+        Case GetButtonSlot28().Name : _legendIndexCurrent = 22 : editButton = GetButtonSlot28() : AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.TextLabels(0).TxT, StringTable.ReadString(49824) & _statusText & StringTable.ReadString(49767), _drawOrderCount) : SetButtonSlot28(DirectCast(editButton, RenlevoControls.ButtonNC))
         Case GetButtonSlot07().Name
           _legendIndexCurrent = 23
           ' _groupIds maps the selected list row to the TLab index, and _textItems supplies that
           ' entry's name for the dialog caption.
           Dim textIndex As Integer = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
           editButton = GetButtonSlot07()
-          AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.TextLabels(textIndex).TxT, StringTable.ReadString(49824) & _statusText & StringTable.ReadString(49839) & _textItems(textIndex) & StringTable.ReadString(49844), _drawOrderCount)
+          AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.TextLabels(textIndex).TxT, StringTable.ReadString(49824) & _statusText & StringTable.ReadString(49839) & _textItems(textIndex) & StringTable.ReadString(49844), _drawOrderCount)
           SetButtonSlot07(DirectCast(editButton, RenlevoControls.ButtonNC))
         Case GetButtonSlot27().Name : _legendIndexCurrent = 24 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49824) & _statusText & StringTable.ReadString(49740), _rosePlot.Legend.TextLabels(0).TxT, _drawOrderCount)
         Case GetButtonSlot05().Name
           _legendIndexCurrent = 25
           Dim textIndex As Integer = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
           AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49824) & _statusText & StringTable.ReadString(49839) & _textItems(textIndex) & StringTable.ReadString(49903), _rosePlot.Legend.TextLabels(textIndex).TxT, _drawOrderCount)
-        Case GetPrintButton2().Name : _legendIndexCurrent = 26 : editButton = GetPrintButton2() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), _drawOrderCount) : SetPrintButton(DirectCast(editButton, RenlevoControls.ButtonNC))
+        Case GetPrintButton2().Name : _legendIndexCurrent = 26 : editButton = GetPrintButton2() : AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), _drawOrderCount) : SetPrintButton(DirectCast(editButton, RenlevoControls.ButtonNC))
         Case ButtonNC6().Name
           _legendIndexCurrent = 27
           ' _indexesC maps rows of CheckedListBox2 to VLab indexes; _indexesB below does the same
           ' for CheckedListBox1 and SLab.
           Dim lineIndex As Integer = _indexesC(CheckedListBox2().SelectedIndex + 1)
           editButton = ButtonNC6()
-          AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.ValueLabels2(lineIndex).TxT, StringTable.ReadString(50023) & lineIndex.ToString & StringTable.ReadString(49767), _drawOrderCount)
+          AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.ValueLabels2(lineIndex).TxT, StringTable.ReadString(50023) & lineIndex.ToString & StringTable.ReadString(49767), _drawOrderCount)
           ButtonNC6(DirectCast(editButton, RenlevoControls.ButtonNC))
         Case GetSaveButton().Name : _legendIndexCurrent = 28 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), _rosePlot.Legend.ValueLabels2(0).TxT, _drawOrderCount)
         Case ButtonNC5().Name
           _legendIndexCurrent = 29
           Dim lineIndex As Integer = _indexesC(CheckedListBox2().SelectedIndex + 1)
           AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & lineIndex.ToString & StringTable.ReadString(49740), _rosePlot.Legend.ValueLabels2(lineIndex).TxT, _drawOrderCount)
-        Case ButtonNC2().Name : _legendIndexCurrent = 30 : editButton = ButtonNC2() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), _drawOrderCount) : ButtonNC2(DirectCast(editButton, RenlevoControls.ButtonNC))
+        Case ButtonNC2().Name : _legendIndexCurrent = 30 : editButton = ButtonNC2() : AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), _drawOrderCount) : ButtonNC2(DirectCast(editButton, RenlevoControls.ButtonNC))
         Case GetButtonSlot52().Name
           _legendIndexCurrent = 31
           Dim symbolIndex As Integer = _indexesB(CheckedListBox1().SelectedIndex + 1)
           editButton = GetButtonSlot52()
-          AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.SymbolLabels(symbolIndex).TxT, StringTable.ReadString(50216) & symbolIndex.ToString & StringTable.ReadString(49767), _drawOrderCount)
+          AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.SymbolLabels(symbolIndex).TxT, StringTable.ReadString(50216) & symbolIndex.ToString & StringTable.ReadString(49767), _drawOrderCount)
           SetButtonSlot52(DirectCast(editButton, RenlevoControls.ButtonNC))
         Case ButtonNC1().Name : _legendIndexCurrent = 32 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), _rosePlot.Legend.SymbolLabels(0).TxT, _drawOrderCount)
         Case GetButtonSlot50().Name
@@ -108,7 +108,7 @@ Namespace ZENDEZO
           _legendIndexCurrent = 35
           Dim groupIndex As Integer = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
           editButton = GetButton2()
-          AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.GroupLabels(groupIndex).Title, StringTable.ReadString(50322), _drawOrderCount)
+          AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.GroupLabels(groupIndex).Title, StringTable.ReadString(50322), _drawOrderCount)
           SetButton2(DirectCast(editButton, RenlevoControls.ButtonNC))
         Case GetButton12().Name
           _legendIndexCurrent = 36
@@ -118,7 +118,7 @@ Namespace ZENDEZO
           _legendIndexCurrent = 37
           Dim textIndex As Integer = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
           editButton = GetButton5()
-          AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.TextLabels(textIndex).Title, StringTable.ReadString(50430), _drawOrderCount)
+          AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.TextLabels(textIndex).Title, StringTable.ReadString(50430), _drawOrderCount)
           SetButton52(DirectCast(editButton, RenlevoControls.ButtonNC))
         Case GetButton4().Name
           _legendIndexCurrent = 38
@@ -128,7 +128,7 @@ Namespace ZENDEZO
           _legendIndexCurrent = 39
           Dim lineIndex As Integer = _indexesC(CheckedListBox2().SelectedIndex + 1)
           editButton = ButtonNC4()
-          AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.ValueLabels2(lineIndex).Title, StringTable.ReadString(50526), _drawOrderCount)
+          AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.ValueLabels2(lineIndex).Title, StringTable.ReadString(50526), _drawOrderCount)
           ButtonNC4(DirectCast(editButton, RenlevoControls.ButtonNC))
         Case ButtonNC3().Name
           _legendIndexCurrent = 40
@@ -138,13 +138,13 @@ Namespace ZENDEZO
           _legendIndexCurrent = 41
           Dim symbolIndex As Integer = _indexesB(CheckedListBox1().SelectedIndex + 1)
           editButton = ButtonNC4()
-          AxisHelper.EditButtonTextLine(editButton, _rosePlot.Legend.SymbolLabels(symbolIndex).Title, StringTable.ReadString(50526), _drawOrderCount)
+          AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.SymbolLabels(symbolIndex).Title, StringTable.ReadString(50526), _drawOrderCount)
           ButtonNC4(DirectCast(editButton, RenlevoControls.ButtonNC))
         Case GetButtonSlot36().Name
           _legendIndexCurrent = 42
           Dim symbolIndex As Integer = _indexesB(CheckedListBox1().SelectedIndex + 1)
           AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & symbolIndex.ToString & StringTable.ReadString(50403), _rosePlot.Legend.SymbolLabels(symbolIndex).Title, _drawOrderCount)
-        Case GetButton03().Name : _legendIndexCurrent = 321 : editButton = GetButton03() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.Labs.Comments(GetCheckedList4().SelectedIndex + 1), StringTable.ReadString(51897), _drawOrderCount) : SetButton03(DirectCast(editButton, RenlevoControls.ButtonNC))
+        Case GetButton03().Name : _legendIndexCurrent = 321 : editButton = GetButton03() : AxisHelper.EditTextFormat(editButton, _rosePlot.Labs.Comments(GetCheckedList4().SelectedIndex + 1), StringTable.ReadString(51897), _drawOrderCount) : SetButton03(DirectCast(editButton, RenlevoControls.ButtonNC))
         ' These two edit number formats, not text, so no button is passed or stored back.
         Case GetNextButton().Name : _legendIndexCurrent = 322 : AxisHelper.EditNumberFormat(StringTable.ReadString(336204), _rosePlot.ReferenceCircleLabelFormat, _drawOrderCount)
         Case GetBackButton().Name : _legendIndexCurrent = 323 : AxisHelper.EditNumberFormat(StringTable.ReadString(336263), _rosePlot.MagnitudeLabelFormat, _drawOrderCount)
@@ -318,8 +318,8 @@ Namespace ZENDEZO
         Case GetButton1().Name : _legendIndexCurrent = 622 : AxisHelper.ShowLineFormDialog(StringTable.ReadString(336347), _rosePlot.MeanLines.Line, _rosePlot.MeanLines.LineAddEnds, True, StringTable.ReadString(9382), Enums._SourceType.Symbols, AxisHelper.ToFillGroups(_rosePlot.MeanSymbols), _drawOrderCount, False, 0)
         Case GetCloseButton3().Name : _legendIndexCurrent = 624 : AxisHelper.ShowLineFormDialog(StringTable.ReadString(336382), _rosePlot.InteriorObjectsBorders.Line, _rosePlot.InteriorObjectsBorders.LineAddEnds, True, StringTable.ReadString(9382), Enums._SourceType.Symbols, AxisHelper.ToFillGroups(_rosePlot.MeanSymbols), _drawOrderCount, False, 0)
         Case GetApplyButton().Name : _legendIndexCurrent = 625 : AxisHelper.ShowFillDialog(StringTable.ReadString(336409), _rosePlot.InteriorObjectsFills, False, "", Enums._SourceType.Fills, _rosePlot.InteriorObjectsFills, _drawOrderCount, False)
-        Case GetButton49().Name : _legendIndexCurrent = 631 : editButton = GetButton49() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.MagnitudeLabelFont, StringTable.ReadString(336448), _drawOrderCount) : SetButton49(DirectCast(editButton, RenlevoControls.ButtonNC))
-        Case GetButton21().Name : _legendIndexCurrent = 632 : editButton = GetButton21() : AxisHelper.EditButtonTextLine(editButton, _rosePlot.ReferenceCircleLabelFont, StringTable.ReadString(336523), _drawOrderCount) : SetButton21(DirectCast(editButton, RenlevoControls.ButtonNC))
+        Case GetButton49().Name : _legendIndexCurrent = 631 : editButton = GetButton49() : AxisHelper.EditTextFormat(editButton, _rosePlot.MagnitudeLabelFont, StringTable.ReadString(336448), _drawOrderCount) : SetButton49(DirectCast(editButton, RenlevoControls.ButtonNC))
+        Case GetButton21().Name : _legendIndexCurrent = 632 : editButton = GetButton21() : AxisHelper.EditTextFormat(editButton, _rosePlot.ReferenceCircleLabelFont, StringTable.ReadString(336523), _drawOrderCount) : SetButton21(DirectCast(editButton, RenlevoControls.ButtonNC))
         Case GetButton19().Name : _legendIndexCurrent = 633 : editButton = GetButton19() : AxisHelper.EditTickmarkFormat(0, editButton, _rosePlot.ReferenceCircle, _rosePlot.ReferenceCircleMajorTickmarkFormat, StringTable.ReadString(336612), 1, _drawOrderCount) : SetButton19(DirectCast(editButton, RenlevoControls.ButtonNC))
         Case GetButton16().Name : _legendIndexCurrent = 634 : editButton = GetButton16() : AxisHelper.EditTickmarkFormat(0, editButton, _rosePlot.ReferenceCircle, _rosePlot.ReferenceCircleMinorTickmarkFormat, StringTable.ReadString(336677), 1, _drawOrderCount) : SetButton16(DirectCast(editButton, RenlevoControls.ButtonNC))
         ' Unknown buttons reset the code to 0 but still cause a redraw, since ok stays True.
