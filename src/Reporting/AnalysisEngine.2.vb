@@ -12,7 +12,7 @@ Partial Friend NotInheritable Class AnalysisEngine
         ' above are not caught here.
         On Error GoTo Fatal
         InitRulers()
-        StringTables2.LoadMessages(procId, ErrorTexts)
+        StringTables2.LoadStringTable(procId, ErrorTexts)
         ChartHelpers.PollForCancel()
         With Format
             .Mean = .GetFormat(PanelObjects(122).V(0), PrintMode)

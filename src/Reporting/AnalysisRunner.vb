@@ -52,7 +52,7 @@ Namespace Reporting
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
             GlobalSettings.UpdateErrorCode = 0
             On Error GoTo ErrorFree
-            StringTables2.LoadProcedureStrings(procNumber, ProcStrings)
+            StringTables2.LoadStringTable(procNumber, ProcStrings)
 
             ReportStep = 0
             ModelEstimator.LoadModelFromPanel(State, PanelObjects)

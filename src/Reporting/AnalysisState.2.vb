@@ -20,7 +20,7 @@ Partial Friend NotInheritable Class AnalysisState
 
 		' Runtime errors from here on go to Error_Handler; the setup lines above run outside it.
 		On Error GoTo Error_Handler
-		StringTables2.LoadSectionLabels(SectionNum, ColumnNames)
+		StringTables2.LoadStringTable(SectionNum, ColumnNames)
 
 		_dataSet.Buffer = PanelObjects(252).V(0)
 		_dataSet.Notes = PanelObjects(253).V(0)

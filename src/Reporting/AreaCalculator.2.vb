@@ -19,7 +19,7 @@ Namespace Reporting
             System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
             GlobalSettings.UpdateErrorCode = 0
 
-            StringTables2.LoadCaptions(procNumber, Captions)
+            StringTables2.LoadStringTable(procNumber, Captions)
 
             ' Errors raised before this line are not routed to DimErr.
             On Error GoTo DimErr

@@ -35,7 +35,7 @@ Partial Friend NotInheritable Class BarChartReport
 
         _cursorLabel = ""
 
-        StringTables2.LoadMessages(messageId, _categoryNames)
+        StringTables2.LoadStringTable(messageId, _categoryNames)
 
         ' When panel object 15 is 1, the range chart setting is forced to 1 and panel object 14 is
         ' ignored.

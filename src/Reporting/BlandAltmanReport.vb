@@ -103,7 +103,7 @@ Partial Friend NotInheritable Class BlandAltmanReport
         Dim startValue As Single = 0.0!
         Call TextBuilder.Initialize(startValue)
         InitRulers()
-        StringTables2.LoadProcStrings(procId, _sectionNotes)
+        StringTables2.LoadStringTable(procId, _sectionNotes)
 
         _title = ListSamples.BuildPatternForLevel(_panelObjects(7).V(0), _sampleSize)
         _xLabel = ListSamples.BuildPatternForLevel(_panelObjects(9).V(0), _sampleSize)

@@ -28,7 +28,7 @@ Partial Friend NotInheritable Class BoxPlotBuilder
 		GlobalSettings.UpdateErrorCode = 0 '0=print the varname list now
 
 		'get strings from pgm strings file
-		StringTables2.LoadProgramStrings(programId, _labelNames)
+		StringTables2.LoadStringTable(programId, _labelNames)
 
 		_xAxisTitle = ListSamples.BuildPatternForLevel(userInputs(151).V(0), _endRow) 'Set to Power1
 		_yAxisTitle = ListSamples.BuildPatternForLevel(userInputs(153).V(0), _endRow) 'Set to Power2

@@ -32,7 +32,7 @@ Partial Friend NotInheritable Class BoxPlotBuilder4
 
         InitializeAnalysis()
 
-        StringTables2.LoadNoteTexts(numSavedAnalyses, NoteTexts)
+        StringTables2.LoadStringTable(numSavedAnalyses, NoteTexts)
 
         Percentage = SpecialFunctions.ToDouble2(PanelObjects(39).V(0))
         TextBuilder.CheckPercentage(Percentage, IsComplete, ConclusionText)

@@ -22,7 +22,7 @@ Namespace Reporting
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
             GlobalSettings.UpdateErrorCode = 0
-            StringTables2.LoadMessages(iMode, Messages)
+            StringTables2.LoadStringTable(iMode, Messages)
 
             ' These patterns read DecimalPlaces before it is set further down, so they use
             ' whatever value the field already holds.

@@ -19,7 +19,7 @@ Partial Friend NotInheritable Class CensorSummaryReport
 
 		On Error GoTo CalcError
 
-		Call StringTables2.LoadTextStrings(xscale, Headers)
+		Call StringTables2.LoadStringTable(xscale, Headers)
 
 		CensorRegion.NumPercentiles = SeriesModule.BuildSequence(1, CStr(PanelObjects(10).V(0)), CensorRegion.Percentiles, 1.0E-300, 100)
 		For RightIndex = 1 To CensorRegion.NumPercentiles

@@ -37,7 +37,7 @@ Partial Friend NotInheritable Class ChartBuilder2
         _evaluationCount = 1
         _exportFormat = ""
         '
-        StringTables2.LoadMessages(m, _messages)
+        StringTables2.LoadStringTable(m, _messages)
         '
         _parameters.RangeChart = 0
         ' Each V(0) is the first value of the panel control with that index.

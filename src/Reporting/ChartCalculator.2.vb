@@ -31,7 +31,7 @@ Partial Friend NotInheritable Class ChartCalculator
 
 		DefineRulers()
 
-		StringTables2.LoadMessages(procId, Aliases)
+		StringTables2.LoadStringTable(procId, Aliases)
 
 		ChartHelpers.PollForCancel()
 		Dim i, j As Integer

@@ -28,7 +28,7 @@ Namespace Reporting
             _bootstrapRuns = 1
 
             _exportFileName = ""
-            StringTables2.LoadMessages(ErrorNum, _messages)
+            StringTables2.LoadStringTable(ErrorNum, _messages)
             ' CalcRows and ChartRows receive identical method, range and count values from the
             ' same panel cells. Pass 2 reloads both from a different set of cells.
             _chartParams.RangeChart = _panelObjects(14).V(0)

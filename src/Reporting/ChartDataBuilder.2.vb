@@ -29,7 +29,7 @@ Namespace Reporting
 
       _activeIndex = 1
       _selectedName = ""
-      StringTables2.LoadProcedureLabels(PDSIdNum, _labels)
+      StringTables2.LoadStringTable(PDSIdNum, _labels)
 
       _xbarParameters.ChartType = 2 ' mean & r
 

@@ -23,7 +23,7 @@ Namespace Reporting
             On Error GoTo ErrorHandler
             _objectCount2 = 1
             _panelTitle = ""
-            StringTables2.LoadMessages(procedureId, _messages)
+            StringTables2.LoadStringTable(procedureId, _messages)
             _xbarParams.RangeChart = 1
             _xbarParams.showCusum = CInt(_panelObjects(54).V(0))
             _xbarParams.CusumH = SpecialFunctions.ToDouble2(_panelObjects(121).V(0))

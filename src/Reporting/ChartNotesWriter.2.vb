@@ -25,7 +25,7 @@ Partial Friend NotInheritable Class ChartNotesWriter
         On Error GoTo ErrorHandler
         SubgroupCount = 1
         Footnote = ""
-        StringTables2.LoadProcedureStrings(N, _footerLines)
+        StringTables2.LoadStringTable(N, _footerLines)
         _parameters.RangeChart = 0
         _parameters.showCusum = CInt(PanelObjects(54).V(0))
         _parameters.CusumH = SpecialFunctions.ToDouble2(PanelObjects(121).V(0))

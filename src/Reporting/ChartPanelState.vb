@@ -233,7 +233,7 @@ Partial Friend NotInheritable Class ChartPanelState
       On Error GoTo PROC_ERR
 
       ' Fills _columnNames. Element 1 becomes the page title below.
-      StringTables2.LoadTreatmentLabels(Num_Treats, _columnNames)
+      StringTables2.LoadStringTable(Num_Treats, _columnNames)
 
       ChartHelpers.PollForCancel()
 

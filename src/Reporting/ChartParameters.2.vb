@@ -36,7 +36,7 @@ Partial Friend NotInheritable Class ChartParameters
 		IndexOffset = 1 ' errornumber
 		Description = ""
 
-		StringTables2.LoadMessages(procId, Headers)
+		StringTables2.LoadStringTable(procId, Headers)
 		_chartParams.RangeChart = 0 'on individuals chart
 		_chartParams.showCusum = PanelObjects(54).V(0)
 

@@ -34,7 +34,7 @@ Namespace Reporting
             Data.NumTypes = 4
             On Error GoTo L3
 
-            StringTables2.LoadScreenValues(RowNumber, RowNames)
+            StringTables2.LoadStringTable(RowNumber, RowNames)
 
             ReDim Data.Letters(Data.MaxGroups)
             For LoopIndex = 0 To Data.MaxGroups

@@ -32,7 +32,7 @@ Namespace Reporting
             On Error GoTo L1
 
             Call InitializeRulers()
-            Call StringTables2.LoadNames(R1, _names)
+            Call StringTables2.LoadStringTable(R1, _names)
 
             ' A panel value of 1 maps to 0 and any other value to 2. The result selects the number
             ' pattern and is passed with every numeric cell.

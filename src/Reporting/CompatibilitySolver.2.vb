@@ -12,7 +12,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
         On Error GoTo L1
 
         LoadRulerData()
-        StringTables2.LoadMessages(procNo, _messages)
+        StringTables2.LoadStringTable(procNo, _messages)
 
         Phase = CInt(PanelObjects(33).V(0))
         If Phase = 1 Then

@@ -29,7 +29,7 @@ Namespace Reporting
             On Error GoTo L3
             Bucket = 1
             Key = ""
-            StringTables2.LoadMessages(procId, _messages)
+            StringTables2.LoadStringTable(procId, _messages)
             _chartParams.RangeChart = 1
             ' These first-pass settings come from panel items 4, 5, 6 and 163. The second pass
             ' reloads CalcRows and ChartRows from items 8, 9, 10 and 164.

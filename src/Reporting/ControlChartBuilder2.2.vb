@@ -38,7 +38,7 @@ Partial Friend NotInheritable Class ControlChartBuilder2
 
         ' _captions supplies the missing-variable error text (37), the level column title (3) and
         ' the factor tables read from captions 51 to 99.
-        StringTables2.LoadPanelCaptions(iPanel, _captions)
+        StringTables2.LoadStringTable(iPanel, _captions)
 
         With _parameters
             ' get control values

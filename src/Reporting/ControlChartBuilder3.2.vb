@@ -52,7 +52,7 @@ Namespace Reporting
             _footerText = ""
 
             ' Later steps read messages 3, 37 and 51 to 99 from this table.
-            Call StringTables2.LoadProcedureMessages(procedureId, _messages)
+            Call StringTables2.LoadStringTable(procedureId, _messages)
 
             ' When cell 15 is 1, the range-chart choice in cell 14 is ignored. The same cell also
             ' sets _bandCount further down.

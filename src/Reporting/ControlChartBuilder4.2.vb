@@ -28,7 +28,7 @@ Namespace Reporting
 			On Error GoTo failed
 			_activeIndex = 1
 			_fileName = ""
-			Call StringTables2.LoadCaptionTexts(TotN, _captionTexts)
+			Call StringTables2.LoadStringTable(TotN, _captionTexts)
 
 			'Set variables particular to this analysis
 			_chartParams.ChartType = 3

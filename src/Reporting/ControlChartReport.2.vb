@@ -24,7 +24,7 @@ Partial Friend NotInheritable Class ControlChartReport
 
 		InitRulers()
 
-		StringTables2.LoadNoteStrings(InUse, _notesArray)
+		StringTables2.LoadStringTable(InUse, _notesArray)
 
 		_limitValue3 = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
 

@@ -34,7 +34,7 @@ Partial Friend NotInheritable Class CorrelationAnalysis2
         On Error GoTo ErrorTrap
 
         'Open the procedure panel.
-        StringTables2.LoadLabels(Press, Labels)
+        StringTables2.LoadStringTable(Press, Labels)
 
         Range.Decimals = CInt(Panels(15).V(0))
         ' The panel value is only a switch: 1 gives 0 decimals, any other value gives 2.

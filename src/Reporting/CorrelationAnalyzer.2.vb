@@ -18,7 +18,7 @@ Partial Friend NotInheritable Class CorrelationAnalyzer
 		ReDim _reportLines(4)
 
 		On Error GoTo LoadPanel_Error
-		StringTables2.LoadProcMessages(H, Notes)
+		StringTables2.LoadStringTable(H, Notes)
 		ListSamples.LoadDefaultSizes(Level, 0)
 
 		SeriesCount = CInt(_panelObjects(15).V(0))

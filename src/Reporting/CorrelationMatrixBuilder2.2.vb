@@ -35,7 +35,7 @@ Namespace Reporting
             ' goes to the caller instead of to ErrorHandler.
             On Error GoTo ErrorHandler
 
-            StringTables2.LoadNames(procedureId, _names)
+            StringTables2.LoadStringTable(procedureId, _names)
 
             ' Save control values
             _plotStyle.Decimals = CInt(_panelObjects(15).V(0))

@@ -29,7 +29,7 @@ Partial Friend NotInheritable Class CorrelationMatrixBuilder3
         ' the generic message and resumes at L1.
         On Error GoTo L2
 
-        Call StringTables2.ReadPanelInput(procId, _labels)
+        Call StringTables2.LoadStringTable(procId, _labels)
 
         ' A panel value of 1 means no decimals. Any other value gives 2 decimals, and every format
         ' pattern below is built from this setting.

@@ -34,7 +34,7 @@ Partial Friend NotInheritable Class CoxReportWriter
         ' at L0, which restores the output view.
         On Error GoTo L1
 
-        Call StringTables2.LoadFootnotes(_defaultCount, _footnotes)
+        Call StringTables2.LoadStringTable(_defaultCount, _footnotes)
 
         _parameters.Buffer = _panelObjects(252).V(0)
         _parameters.Notes = _panelObjects(253).V(0)

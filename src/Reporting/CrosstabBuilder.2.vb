@@ -80,7 +80,7 @@ GlobalSettings.UpdateMessages(53))
             ' Errors from here on go to L1. The setup above this line is not covered.
             On Error GoTo L1
 
-            StringTables2.LoadProcedureStrings(procedureId, FormatNames)
+            StringTables2.LoadStringTable(procedureId, FormatNames)
 
             ChartHelpers.PollForCancel()
             ListSamples.LoadDefaultSizes(BreakParams(1).VariableNames, BreakParams(1).ValueLabels)

@@ -29,7 +29,7 @@ Namespace Reporting
 			On Error GoTo ErrHandler
 
 			'Create a new text control.
-			StringTables2.CreateNewOutput(d, _plotCaptions)
+			StringTables2.LoadStringTable(d, _plotCaptions)
 			AutoReportModule.InitRuler(_htmlReportState.TitleRuler)
 			InitRulers()
 

@@ -57,7 +57,7 @@ Namespace Reporting
 			System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 			GlobalSettings.UpdateErrorCode = 0
 
-			StringTables2.ReadPanelStatus(NPanel, PanelStatus) 'Get the status of this graph so we can fill the form
+			StringTables2.LoadStringTable(NPanel, PanelStatus) 'Get the status of this graph so we can fill the form
 
 			' From here on any runtime error shows a message and resumes at Finish; errors in the
 			' setup above are not trapped here.

@@ -21,7 +21,7 @@ Namespace Reporting
             ' Runtime errors in the setup calls above are not caught by this handler. From here on
             ' they go to L1.
             On Error GoTo L1
-            StringTables2.LoadMessages(procedureId, _messages)
+            StringTables2.LoadStringTable(procedureId, _messages)
             Dim i, j As Integer
             StyleMapper.AppendLine(_panel.RichTextBox_Notes, _messages(73))
             ListSamples.LoadDefaultSizes(FactorSeed, _intValue119)

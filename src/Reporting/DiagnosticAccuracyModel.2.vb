@@ -20,7 +20,7 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
 
         GlobalSettings.UpdateErrorCode = 0
 
-        Call StringTables2.LoadLabels(procedureNo, HeaderLabels)
+        Call StringTables2.LoadStringTable(procedureNo, HeaderLabels)
 
 ' Only failures after this point reach ErrorHandler. That handler resets the cursor, shows the
 ' error and resumes at ExitSub so the output view is restored.

@@ -19,7 +19,7 @@ Friend NotInheritable Partial Class FactorAnalysis
 
         On Error GoTo ErrorHandler
 
-        StringTables2.LoadMessages(procId, MessageTable)
+        StringTables2.LoadStringTable(procId, MessageTable)
         ListSamples.LoadDefaultSizes([Nothing], 0)
 
         DoubleFlag = PanelObjects(11).V(0)

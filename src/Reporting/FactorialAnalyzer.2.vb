@@ -14,7 +14,7 @@ Namespace Reporting
 
             GlobalSettings.UpdateErrorCode = 0
             Precision2 = 1
-            StringTables2.LoadTitles(ProcId, PageTitles)
+            StringTables2.LoadStringTable(ProcId, PageTitles)
 
             ' Any runtime error from here on jumps to L8, which shows a generic error and resumes
             ' at L7 so the output view is restored. Input problems instead set ErrorMessage and

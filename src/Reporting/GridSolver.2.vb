@@ -3,7 +3,7 @@ Partial Friend NotInheritable Class GridSolver
 
     Private Sub LoadRecords(procedureCode As Integer)
 
-        StringTables2.LoadMessages(procedureCode, _messages)
+        StringTables2.LoadStringTable(procedureCode, _messages)
 
         StyleMapper.AppendLine(_panel.RichTextBox_Notes, _messages(14))
 

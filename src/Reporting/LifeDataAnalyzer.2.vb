@@ -16,7 +16,7 @@ Partial Friend NotInheritable Class LifeDataAnalyzer
         ' From here on, any runtime error jumps to L1, which restores the cursor, reports the
         ' error and resumes at L0. Calls above this line have no handler here.
         On Error GoTo L1
-        StringTables2.LoadMessageTable(Cnt, _messageTable)
+        StringTables2.LoadStringTable(Cnt, _messageTable)
 
         '        Get Percentiles
         _regressionResults.NumPercentiles = SeriesModule.BuildSequence(1, CStr(_panelObjects(10).V(0)), _regressionResults.Percentiles, 1.0E-300, 100.0#)

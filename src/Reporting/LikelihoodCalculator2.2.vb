@@ -27,7 +27,7 @@ Namespace Reporting
             ' Errors raised before this line are not trapped here. After it, any error goes to
             ' ErrHandler and then to LexitH, so the output view and cursor are restored.
             On Error GoTo ErrHandler
-            StringTables2.LoadPanelStrings(ISt, _footnotes)
+            StringTables2.LoadStringTable(ISt, _footnotes)
 
             SpecialFunctions.ParseNumber(_panelObjects(13).V(0), _context.Drift, _pageIndex)
 

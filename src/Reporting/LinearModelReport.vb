@@ -36,7 +36,7 @@ Partial Friend NotInheritable Class LinearModelReport
         ' and resumes at L0 so cleanup still runs.
         On Error GoTo L1
 
-        StringTables2.LoadLabels(procIndex, sectionNames)
+        StringTables2.LoadStringTable(procIndex, sectionNames)
 
         PopulateModel(state, text, objs)
         ' These routines report failure through state.ErrorMessage instead of raising, so each

@@ -63,7 +63,7 @@ Partial Friend NotInheritable Class ModelFitter2
 		' instead go to ErrorOut with their own message. Both paths reset the cursor and restore
 		' the output view.
 		On Error GoTo endit
-		StringTables2.LoadCaptions(CurrRow, Captions)
+		StringTables2.LoadStringTable(CurrRow, Captions)
 		ChartHelpers.PollForCancel()
 		ListSamples.LoadDefaultSizes(ChainIndex, 0)
 		ListSamples.LoadDefaultSizes(sizes.ChainIndex, 0)

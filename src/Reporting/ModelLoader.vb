@@ -32,7 +32,7 @@ Partial Friend NotInheritable Class ModelLoader
         'See if this sub reports an error. If it does, we jump to the error handling code at the bottom of this procedure
         On Error GoTo ErrHand
 
-        StringTables2.LoadSectionNames(analysisIndex, sectionNames)
+        StringTables2.LoadStringTable(analysisIndex, sectionNames)
 
         LoadModel(model, modelName, panelObjs)
         ' Each loading step reports failure through model.ErrorMessage. A non-empty message jumps

@@ -30,7 +30,7 @@ Namespace Reporting
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
             GlobalSettings.UpdateErrorCode = 0
             On Error GoTo ErrorFree
-            StringTables2.LoadProcedureStrings(procNumber, procStrings)
+            StringTables2.LoadStringTable(procNumber, procStrings)
 
             ModelConfigLoader.LoadModelConfig(state, configText, panels)
             If Len(state.StatusString) > 0 Then GoTo SimpleMlErr

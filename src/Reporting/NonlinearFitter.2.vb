@@ -45,7 +45,7 @@ Namespace Reporting
             ' at L0, which restores the output view and cursor. Failures before this line are not
             ' handled here. Resume also clears the error state before the normal exit.
             On Error GoTo L2
-            StringTables2.LoadProcMessages(procIndex, _reportLabels)
+            StringTables2.LoadStringTable(procIndex, _reportLabels)
             _precisionMode = _panelObjects(53).V(0)
             ' A panel value of 1 selects mode 0. Any other value selects mode 2.
             If _precisionMode = 1 Then

@@ -121,7 +121,7 @@ ByRef panelForm As ZENDEZO.PanelFrm)
         ' Errors before this line are not trapped here and go to the caller. That includes the
         ' wait cursor already set above.
         On Error GoTo TrapError
-        StringTables2.LoadProcMessages(procNumber, SpareTextArray1)
+        StringTables2.LoadStringTable(procNumber, SpareTextArray1)
         ChartHelpers.PollForCancel()
         ListSamples.LoadDefaultSizes(SpareInt39, 0)
         ListSamples.LoadDefaultSizes(sizes.SpareInt39, 0)

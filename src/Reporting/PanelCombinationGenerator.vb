@@ -32,7 +32,7 @@ Friend NotInheritable Class PanelCombinationGenerator
         Cursor.Current = Cursors.WaitCursor
         GlobalSettings.UpdateErrorCode = 0
         On Error GoTo ErrorTrap
-        StringTables2.FileBuilder(VariableCount, WF)
+        StringTables2.LoadStringTable(VariableCount, WF)
         MaxFC = 12
         MaxJ = 0
         NRows = 0

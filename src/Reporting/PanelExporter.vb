@@ -50,7 +50,7 @@ Friend NotInheritable Class PanelExporter
         GlobalSettings.UpdateErrorCode = 0
         ' Errors raised by the ruler reset and wait cursor above are not caught by this handler.
         On Error GoTo ErrorTrap
-        StringTables2.LoadProcedureStrings(procIndex, procStrings)
+        StringTables2.LoadStringTable(procIndex, procStrings)
         SetupRulers()
         AutoReportModule.ResetDocumentState(report)
         AutoReportModule.ResetPageTitle(report.Ptt)

@@ -61,7 +61,7 @@ Friend NotInheritable Class PanelReportBuilder2
 
         'Title lines
         cTitle = StringTable.ReadString(1047725)
-        StringTables2.LoadCommentText(PanelNumber, CommText)
+        StringTables2.LoadStringTable(PanelNumber, CommText)
 
         ' Direction is set to 0 just before this test, so the title always comes from the first
         ' branch here.

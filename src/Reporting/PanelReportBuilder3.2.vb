@@ -31,7 +31,7 @@ Partial Friend NotInheritable Class PanelReportBuilder3
 		GlobalSettings.UpdateErrorCode = 0
 		On Error GoTo ErrorHandler
 		
-		Call StringTables2.GetPanelLabels(pPanNumOld, _labels)
+		Call StringTables2.LoadStringTable(pPanNumOld, _labels)
 		_panelSettings.Method = CType(_panelObjects(21).V(0), OutputModes.CalcMode)
 		_reportScale = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
 		

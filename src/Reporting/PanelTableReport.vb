@@ -112,7 +112,7 @@ Friend NotInheritable Class PanelTableReport
       Cursor.Current = Cursors.WaitCursor                             'Turn on hourglass
       GlobalSettings.UpdateErrorCode = 0
       On Error GoTo ProcError
-      Call StringTables2.LoadMessages(procIndex, MessageTable)
+      Call StringTables2.LoadStringTable(procIndex, MessageTable)
       ' Each panel slot holds its option in V(0), and a nonzero value requests that table.
       showReliability = CInt(ColumnTable(6).V(0))
       showCountTable = CInt(ColumnTable(7).V(0))

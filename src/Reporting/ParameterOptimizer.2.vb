@@ -44,7 +44,7 @@ Partial Friend NotInheritable Class ParameterOptimizer
 
         ' Errors raised before this line are not caught by ErrorHandler.
         On Error GoTo ErrorHandler
-        StringTables2.LoadMessages(procedureId, _uiLabels)
+        StringTables2.LoadStringTable(procedureId, _uiLabels)
         _printDecimals = CInt(_panelObjects(53).V(0))
         ' A panel value of 1 means zero printed decimals. Any other value gives two.
         If _printDecimals = 1 Then

@@ -104,7 +104,7 @@ Namespace Reporting
 
 			On Error GoTo L1
 			InitializeRulers()
-			StringTables2.LoadProcStrings(procId, procStrings)
+			StringTables2.LoadStringTable(procId, procStrings)
 			baseline = SpecialFunctions.ToDouble2(panelObjs(4).V(0))
 			ListSamples.LoadDefaultSizes(varLabelMode, valueLabelMode)
 			yFactors = New Factors.FactorType(1) {}

@@ -80,7 +80,7 @@ Partial Friend NotInheritable Class PlotGenerator
         ' From here on, runtime errors go to PrintError99. Statements above this line have no
         ' handler.
         On Error GoTo PrintError99
-        StringTables2.LoadCaptions(keyField, Captions)
+        StringTables2.LoadStringTable(keyField, Captions)
         ListSamples.LoadDefaultSizes(VariableLabelIndex, 0)
 
         ' Entry 70 equal to 1 selects 0 decimal places; any other value selects 2.

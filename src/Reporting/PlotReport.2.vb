@@ -28,7 +28,7 @@ Partial Friend NotInheritable Class PlotReport
         ' From here on, any runtime error ends at the memory error message rather than a
         ' validation message.
         On Error GoTo OutOfMemory100
-        StringTables2.GetMemory(MAXROW, _columnNames)
+        StringTables2.LoadStringTable(MAXROW, _columnNames)
         ReDim _settings.GroupNames(_settings.MaxXVarNos)
 
         For _loopIndex = 0 To _settings.MaxXVarNos

@@ -25,7 +25,7 @@ Partial Friend NotInheritable Class ProfileCalculator
         ' Proc_Err.
         On Error GoTo Proc_Err
 
-        Call StringTables2.ReadColumnNames(columnIndex, _labelTable)
+        Call StringTables2.LoadStringTable(columnIndex, _labelTable)
 
         _dimensionX = CInt(_panelObjects(32).V(0))
         _solveMode = CInt(_panelObjects(30).V(0))

@@ -43,7 +43,7 @@ Partial Friend NotInheritable Class ProjectData2
         'Get the per-analysis information.
         '---------------
 
-        StringTables2.LoadPanelStrings(analysisIndex, _captions)
+        StringTables2.LoadStringTable(analysisIndex, _captions)
 
         _parameters.RangeChart = CInt(_panelObjects(14).V(0))           '0=R/subgroup chart, 1=Max-Min, 2=log-sigma
         _parameters.showCusum = CInt(_panelObjects(54).V(0))

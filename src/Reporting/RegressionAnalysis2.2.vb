@@ -25,7 +25,7 @@ Namespace Reporting
             ' the panel flags and output view. Validation failures instead jump to L2, which shows
             ' FormError and returns without passing through L0.
             On Error GoTo L1
-            StringTables2.LoadTitles(procedureNumber, TitleLines)
+            StringTables2.LoadStringTable(procedureNumber, TitleLines)
             ConfigureModel(Regression, PanelObjects)
             Regression.VariableCount = 2
             Dim residPoints() As LegendStructures.PlotArrayType

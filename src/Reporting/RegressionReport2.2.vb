@@ -36,7 +36,7 @@ Namespace Reporting
             ' never falls through to FINISH.
             On Error GoTo ErrorTrap
             ' Obtain Input Values And Error Check
-            StringTables2.Deal_With_Operator(OHCode, _factorNames)
+            StringTables2.LoadStringTable(OHCode, _factorNames)
             ReadColumnMap(_regression, _panelObjects)
             _regression.VariableCount = 2
             ListSamples.LoadDefaultSizes(_factorCount, 0)

@@ -43,7 +43,7 @@ Namespace Reporting
             ' the panel flag loop still runs. Validation failures jump to ErrorHere instead, which
             ' shows FormError and ends the sub without that loop.
             On Error GoTo PanelError
-            StringTables2.LoadSectionTitles(procId, _sectionTitles)
+            StringTables2.LoadStringTable(procId, _sectionTitles)
             InitializeModel(_linReg, _panelObjects)
             _linReg.VariableCount = 2
             ListSamples.LoadDefaultSizes(_quantityCount, 0)

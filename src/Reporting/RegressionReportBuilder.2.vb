@@ -33,7 +33,7 @@ Namespace Reporting
             ' option settings are still restored. Jumps to FormErrorExit do not pass through
             ' SaveOptions.
             On Error GoTo ErrorHandler
-            StringTables2.LoadMessages(procedureId, _messageTable)
+            StringTables2.LoadStringTable(procedureId, _messageTable)
 
             'Make CommonOrd equal to PanelObj for routines contained in other RENLEVO dll
             ' with reference to PanelObj that can not be changed. Otherwise could

@@ -18,7 +18,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
         ' Any runtime error from here on jumps to L1, which reports it and resumes at L0, so the
         ' panel switches in .Oh are still restored after a crash.
         On Error GoTo L1
-        StringTables2.LoadLabels(procNumber, _labels)
+        StringTables2.LoadStringTable(procNumber, _labels)
         RegressionCalculations.ApplyOutputOptions(_modelResult, _panelObjects)
 
             'Save Wizard Variables

@@ -24,7 +24,7 @@ Partial Friend NotInheritable Class ReportBuilder
 
 		Call ResetState()
 
-        Call StringTables2.LoadLabels(DataOK, Labels)
+        Call StringTables2.LoadStringTable(DataOK, Labels)
 
         Text = CStr(_panelObjects(24).V(0))
         Call ChartHelpers.PollForCancel()

@@ -29,7 +29,7 @@ Partial Friend Class ReportBuilder10
     On Error GoTo ErrorTrap
 
     'This call clears abort flag and displays wait screen
-    StringTables2.ShowWaitScreen(procedureId, _labels)
+    StringTables2.LoadStringTable(procedureId, _labels)
 
     'Retrieve values from panel
     _yAxisLabel = ListSamples.BuildPatternForLevel(_panelObjects(17).V(0), _fontSize)

@@ -31,7 +31,7 @@ Namespace Reporting
             On Error GoTo L1
 
             MatPrintExtra.Procedure = 0
-            Call StringTables2.LoadMessageTable(procedureId, Headers)
+            Call StringTables2.LoadStringTable(procedureId, Headers)
             ChartHelpers.PollForCancel()
 
             ' Any value other than Hidden or Shown runs neither branch of either Select, so no

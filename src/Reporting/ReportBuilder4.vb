@@ -181,7 +181,7 @@ Partial Friend NotInheritable Class ReportBuilder4
 		Cursor.Current = Cursors.WaitCursor
 		GlobalSettings.UpdateErrorCode = 0
 		InitRulers()
-		StringTables2.LoadMessageTable(procedureNumber, _messageTexts)
+		StringTables2.LoadStringTable(procedureNumber, _messageTexts)
 
 		_trendValue = SpecialFunctions.ToDouble2(_plotObjects(39).V(0))
 		' A non-empty _tableFooter after this call is treated as a setup failure and shown as the

@@ -16,7 +16,7 @@ Partial Friend NotInheritable Class ReportBuilder9
         ' Only steps after this line go to ErrorHandler; a failure in the setup above reaches the
         ' caller with the wait cursor still showing.
         On Error GoTo ErrorHandler
-        StringTables2.LoadProcStrings(Revision, SecondNames)
+        StringTables2.LoadStringTable(Revision, SecondNames)
         MultiGroupAnalysis.InitMannWhitneyResult(MannWhitneyResult)
         MultiGroupAnalysis.InitMannWhitneyResult(MannWhitneyExact)
         MultiGroupAnalysis.InitMannWhitneyResult(MannWhitneyCorrected)

@@ -86,7 +86,7 @@ Namespace Reporting
             '*                                               Do error Checking here                                                              *
             '*******************************************************************************************************************************************
 
-            StringTables2.LoadStrings(procedureId, MessageTable)
+            StringTables2.LoadStringTable(procedureId, MessageTable)
             valueFormat = ListSamples.BuildPatternForLevel(ColumnTable(7).V(0), precision)
             percentFormat = ListSamples.BuildPatternForLevel(0, precision)
             detailFormat = ListSamples.BuildPatternForLevel(6, precision)

@@ -12,7 +12,7 @@ Partial Friend NotInheritable Class ScatterPlotExporter
 		' From here any runtime error shows the generic error and resumes at L0. Errors in the
 		' earlier lines are not trapped.
 		On Error GoTo L1
-		StringTables2.LoadProcStrings(procNo, ResourceStrings)
+		StringTables2.LoadStringTable(procNo, ResourceStrings)
 		ListSamples.LoadDefaultSizes(VariableLabelCount, 0)
 		' Math.Abs turns a negative input into a positive value.
 		InertiaSum = Math.Abs(SpecialFunctions.ToDouble2(PanelObjects(20).V(0)))

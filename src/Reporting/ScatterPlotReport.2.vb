@@ -24,7 +24,7 @@ Partial Friend NotInheritable Class ScatterPlotReport
         ' at ProcExit so the output view is restored.
         On Error GoTo Err1
 
-        StringTables2.CreateBasicDataArrays(DataSetNo2, TextTable)
+        StringTables2.LoadStringTable(DataSetNo2, TextTable)
 
         Dim axisLabel As String, histogramTitle As String, probLabel As String
 

@@ -30,7 +30,7 @@ Namespace Reporting
             'Retrieve variables, options, and prepare reports
             On Error GoTo ErrorHandler
 
-            StringTables2.LoadMessages(NumeqnPreVar, Messages)
+            StringTables2.LoadStringTable(NumeqnPreVar, Messages)
             ListSamples.LoadDefaultSizes(OutputIndex, 0)
             ProcDataHelpers.InitializeFactors(PanelObjects(204).V(0), 0, 0, BlockSize, FactorsA)
             ProcDataHelpers.InitializeFactors(PanelObjects(205).V(0), 0, 0, SampleTotal, FactorsB)

@@ -87,7 +87,7 @@ Friend NotInheritable Class SensitivityReport
         ' Runtime errors go to L1, which shows a message and resumes at L0 to restore the output
         ' view and cursor. Validation failures go to L2, which shows the message and ends there.
         On Error GoTo L1
-        StringTables2.LoadStrings(procId, texts)
+        StringTables2.LoadStringTable(procId, texts)
         With panelObjects(1)
             SpecParser.ParseIndexList(1, .V(0), GlobalSettings.FirstRowIndex, _
                 numVars, varList, False, "")

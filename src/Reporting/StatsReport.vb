@@ -204,7 +204,7 @@ Namespace Reporting
             Cursor.Current = Cursors.WaitCursor
             GlobalSettings.UpdateErrorCode = 0
             ReDim _outputLabels(4)
-            StringTables2.LoadMessages(procIndex, _messages)
+            StringTables2.LoadStringTable(procIndex, _messages)
             ' Only errors raised from here on reach ErrorHandler. Setup calls above this line are
             ' not covered.
             On Error GoTo ErrorHandler

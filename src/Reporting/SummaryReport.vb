@@ -56,7 +56,7 @@ Partial Friend NotInheritable Class SummaryReport
         _panelForm = panelForm 'Panel
         On Error GoTo M_Err
 
-        StringTables2.LoadOutputLabels(procId, _outputLabels)
+        StringTables2.LoadStringTable(procId, _outputLabels)
 
         AutoReportModule.InitRuler(_errorState.TitleRuler)
         InitializeRulers()

@@ -20,7 +20,7 @@ Partial Friend NotInheritable Class TwoSampleReport
         On Error GoTo XERROR
         Cursor.Current = Cursors.WaitCursor
         GlobalSettings.UpdateErrorCode = 0
-        StringTables2.LoadMessages(PNum, Messages)
+        StringTables2.LoadStringTable(PNum, Messages)
         NumberFormat = ListSamples.BuildPatternForLevel(PanelObjects(151).V(0), FieldWidth)
         ZeroFormat = ListSamples.BuildPatternForLevel(PanelObjects(153).V(0), FieldWidth)
         ProbFormat = ListSamples.BuildPatternForLevel(PanelObjects(154).V(0), FieldWidth)

@@ -64,7 +64,7 @@ Namespace Reporting
          ' Failures before this point are not routed to ErrorHandler.
          On Error GoTo ErrorHandler
 
-         StringTables2.LoadMessages(ErrorCode, Messages)
+         StringTables2.LoadStringTable(ErrorCode, Messages)
 
          ProcDataHelpers.InitializeFactors(PanelObjects(1).V(0), 0, 0, NoCases, FactorList)
 

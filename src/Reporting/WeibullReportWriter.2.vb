@@ -24,7 +24,7 @@ Namespace Reporting
             ' From here on, runtime errors go to ErrorHandler, which shows a generic message and
             ' then resumes at CleanUp.
             On Error GoTo ErrorHandler
-            StringTables2.LoadMessages(saveFlag, Labels)
+            StringTables2.LoadStringTable(saveFlag, Labels)
             LineStyle = 0
             StartRow = 0
             PointCounter = 0

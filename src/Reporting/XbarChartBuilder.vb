@@ -131,7 +131,7 @@ Friend NotInheritable Class XbarChartBuilder
 
         pagenum = 1
         Msg = ""
-        StringTables2.LoadReportTitles(ff, TitleLines)
+        StringTables2.LoadStringTable(ff, TitleLines)
 
         ProcDataHelpers.InitializeFactors(PanelObj(1).V(0), 0, 0, NumVar, VarFactors)
         ' With no measurement variable selected there is nothing to chart, so the run stops before

@@ -32,7 +32,7 @@ Partial Friend NotInheritable Class XbarChartBuilder2
       On Error GoTo ErrorHandler
       _errorCode = 1
       _statusMessage = ""
-      Call StringTables2.SetUpGlobals(NumVars, _labelNames)
+      Call StringTables2.LoadStringTable(NumVars, _labelNames)
 
       _chartParams.ChartType = 0
 

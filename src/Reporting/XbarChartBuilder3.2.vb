@@ -29,7 +29,7 @@ Partial Friend NotInheritable Class XbarChartBuilder3
         _activeIndex = 1
         _fileName = ""
         ' gather values stored in PanelObject()
-        StringTables2.LoadPanelValues(procNumber, _noteTexts)
+        StringTables2.LoadStringTable(procNumber, _noteTexts)
         _parms.ChartType = 1 '  scatter or line charts only
         ' CalcRows and ChartRows start from the same settings. Both are replaced at 396 before the
         ' second pass.

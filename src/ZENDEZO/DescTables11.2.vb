@@ -28,7 +28,7 @@ Partial Public NotInheritable Class DescTables11
 		' Errors raised before this line are not caught by ErrorHandler.
 		On Error GoTo ErrorHandler
 
-		StringTables2.LoadCaptions(iP, Captions)
+		StringTables2.LoadStringTable(iP, Captions)
 		ChartHelpers.PollForCancel()
 
 		'// Reserve space for variable names

@@ -51,7 +51,7 @@ Partial Public NotInheritable Class PrincipalComponentReport
         ' Errors raised before this line are not routed to ErrorTrap.
         On Error GoTo ErrorTrap
 
-        Reporting.StringTables2.LoadTitleStrings(procId, TitleLabels)
+        Reporting.StringTables2.LoadStringTable(procId, TitleLabels)
         Reporting.ListSamples.LoadDefaultSizes(HeaderCount, 0)
 
         ' Panel slots 6 and 7 mean different settings in the two modes. In single-stage mode they

@@ -42,7 +42,7 @@ Namespace ZENDEZO
 				If _rowOrder(I) <> 0 Or _columnOrder(I) <> 0 Then _rowIndex = 1
 				I = I + 1
 			Loop While I <= 3
-			StringTables2.LoadLabelNames(UPB, _labelNames)
+			StringTables2.LoadStringTable(UPB, _labelNames)
 			_crossTab.ErrorFlag = 0
 			_crossTab.InputType = CInt(_panelObjects(108).V(0))
 			_hideTitle = CInt(_panelObjects(88).V(0))

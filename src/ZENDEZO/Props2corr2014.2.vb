@@ -45,7 +45,7 @@ Partial Public NotInheritable Class Props2corr2014
             End If
         Next I
 
-        Call StringTables2.PanelSetupMain(PanelListCount1, _labelNames)
+        Call StringTables2.LoadStringTable(PanelListCount1, _labelNames)
 
         _crossTab.ErrorFlag = 0
 

@@ -81,7 +81,7 @@ Partial Public NotInheritable Class StemLeafClass
         Cursor.Current = Cursors.WaitCursor
         GlobalSettings.UpdateErrorCode = 0
 
-        StringTables2.GetQuery(psQuery, MessageTable)
+        StringTables2.LoadStringTable(psQuery, MessageTable)
 
         ' A non-numeric entry gives 0; otherwise the sign is dropped and the fraction cut off, so
         ' -3.7 becomes 3.
