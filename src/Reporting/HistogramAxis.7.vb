@@ -425,20 +425,20 @@ Namespace Reporting
                                     ' Each group adds its own legend entry.
                                     ColumnId = 0
                                     For i = 1 To TemplateOption.PlotDataSet.NumGroups
-                                        If TemplateOption.Legend.GLab(i).Show Then
+                                        If TemplateOption.Legend.GroupLabels(i).Show Then
                                             'Do here for one line per variable (labtype)
-                                            If Pass = 1 Then LegendLayout.AddLegendSection(ColumnId, TemplateOption.Legend.TLab(k).NewColumn, TemplateOption.Legend)
+                                            If Pass = 1 Then LegendLayout.AddLegendSection(ColumnId, TemplateOption.Legend.TextLabels(k).NewColumn, TemplateOption.Legend)
 
                                             'Set the current line group
                                             LineF.Border.Line.Grp = i
 
                                             'fill in the text structure first,  have they decided to use default text structure
                                             If .CustomFont = OffOn.Off Then
-                                                TxT = TemplateOption.Legend.TLab(0).TxT.Clone
+                                                TxT = TemplateOption.Legend.TextLabels(0).TxT.Clone
 
                                                 Select Case TemplateOption.Legend.TLabColorSource
                                                     Case TextLabelStyle.Custom
-                                                        TxT.Color = TemplateOption.Legend.TLab(0).TxT.Color
+                                                        TxT.Color = TemplateOption.Legend.TextLabels(0).TxT.Color
                                                     Case TextLabelStyle.Symbol
                                                         TxT.Color = AxisScaling.GetFillArgb(Line.Fill)
                                                         TxT.Transparency = Line.Transparency
@@ -450,7 +450,7 @@ Namespace Reporting
 
                                             'Complete the text structure
                                             If .CustomLayout = OffOn.Off Then
-                                                AxisScaling.CopyTextLineStyle(TemplateOption.Legend.TLab(0).TxT, TxT)
+                                                AxisScaling.CopyTextLineStyle(TemplateOption.Legend.TextLabels(0).TxT, TxT)
                                             Else
                                                 AxisScaling.CopyTextLineStyle(.TxT, TxT)
                                             End If
@@ -458,7 +458,7 @@ Namespace Reporting
                                             'Now make any modifications to coincide with the legend layout/size
                                             TxT.VertAlign(TxT.LayType) = VertPos.Left
                                             'set the label text
-                                            Select Case TemplateOption.Legend.TLab(k).LabelOrder
+                                            Select Case TemplateOption.Legend.TextLabels(k).LabelOrder
                                                 Case TextLabelOrder.VarParam
                                                     ' The label is built by joining text. For example, a
                                                     ' group text "Group A", a combining text " - " and a
@@ -499,20 +499,20 @@ Namespace Reporting
                                                     WidthText = .TWidth : HeightText = .THeight
 
                                                     'sort out the width
-                                                    If (TemplateOption.Legend.TLab(k).CustomLength = OffOn.Off) Then
-                                                        .LineLength = TemplateOption.Legend.TLab(0).Length
+                                                    If (TemplateOption.Legend.TextLabels(k).CustomLength = OffOn.Off) Then
+                                                        .LineLength = TemplateOption.Legend.TextLabels(0).Length
                                                     Else
-                                                        .LineLength = TemplateOption.Legend.TLab(k).Length
+                                                        .LineLength = TemplateOption.Legend.TextLabels(k).Length
                                                     End If
 
                                                     ' The default width is read from Group(0) even
                                                     ' though Grp now points at group i.
                                                     .LineWidth = LineF.Border.Line.Group(0).Style.Width
                                                     If (TemplateOption.Legend.TLabWidthSource = SourceType.CommonSource) Then
-                                                        .LineWidth = TemplateOption.Legend.TLab(0).Width
+                                                        .LineWidth = TemplateOption.Legend.TextLabels(0).Width
                                                     End If
-                                                    If (TemplateOption.Legend.TLab(k).CustomWidth = OffOn.On) Then
-                                                        .LineWidth = TemplateOption.Legend.TLab(k).Width
+                                                    If (TemplateOption.Legend.TextLabels(k).CustomWidth = OffOn.On) Then
+                                                        .LineWidth = TemplateOption.Legend.TextLabels(k).Width
                                                     End If
                                                 Case LegendLayoutPass.LegendDrawPass
                                                     WidthText = .TWidth : HeightText = .THeight
@@ -552,13 +552,13 @@ Namespace Reporting
                                                 Case LegendLayoutPass.LegendDimensionPass
                                                     'Store the line length depandent
                                                     'first get width of symbol area
-                                                    If (TemplateOption.Legend.TLab(k).ShowVertSpace <> OffOn.Off) Then
+                                                    If (TemplateOption.Legend.TextLabels(k).ShowVertSpace <> OffOn.Off) Then
                                                         ' The extra vertical space is recorded only on the
                                                         ' entry for group Startline, and VertPosition is
                                                         ' advanced by it only at that same group, so the gap
                                                         ' appears once per layer.
                                                         If (i = Startline) Then
-                                                            TemplateOption.Legend.Entry(TemplateOption.Legend.EntryId).VerticalSpace = TemplateOption.Legend.TLab(k).VerticalSpace
+                                                            TemplateOption.Legend.Entry(TemplateOption.Legend.EntryId).VerticalSpace = TemplateOption.Legend.TextLabels(k).VerticalSpace
                                                         End If
                                                     End If
 
@@ -570,9 +570,9 @@ Namespace Reporting
                                                         .Height = TemplateOption.Legend.VertPosition
                                                         .TitleHeight = TitleHeight : .TitleWidth = TitleWidth
                                                         .WidthText = WidthText : .WidthSymbol = LineY
-                                                        If (TemplateOption.Legend.TLab(k).ShowVertSpace <> OffOn.Off) Then
+                                                        If (TemplateOption.Legend.TextLabels(k).ShowVertSpace <> OffOn.Off) Then
                                                             If (i = Startline) Then
-                                                                .VerticalSpace = TemplateOption.Legend.TLab(k).VerticalSpace
+                                                                .VerticalSpace = TemplateOption.Legend.TextLabels(k).VerticalSpace
                                                             End If
                                                         End If
                                                     End With
@@ -589,7 +589,7 @@ Namespace Reporting
                                                     End If
                                                     YfromTop = TemplateOption.Legend.Top + TemplateOption.Legend.MarginInside(2) + TemplateOption.Legend.THeightTitle + TemplateOption.Legend.SpacingBefore + TemplateOption.Legend.Entry(TemplateOption.Legend.EntryId).Vert
 
-                                                    If (TemplateOption.Legend.TLab(k).CustomTitle = OffOn.On) Then
+                                                    If (TemplateOption.Legend.TextLabels(k).CustomTitle = OffOn.On) Then
                                                         If (i = Endline) Then
                                                             TitleEntryWidth = TemplateOption.Legend.Entry(TemplateOption.Legend.EntryId).WidthEntry
                                                             XfromLeft = TemplateOption.Legend.Left + TemplateOption.Legend.MarginInside(0) + TemplateOption.Legend.Entry(TemplateOption.Legend.EntryId).HortSymbol
@@ -638,8 +638,8 @@ Namespace Reporting
                                             TemplateOption.Legend.VertPosition = TemplateOption.Legend.VertPosition + (TemplateOption.Legend.SpacingBefore + TemplateOption.Legend.SpacingAfter)
 
                                             If (TemplateOption.Legend.Orientation = DisplayType.Vertical) Then
-                                                If (TemplateOption.Legend.TLab(k).ShowVertSpace <> OffOn.Off And i = Startline) Then
-                                                    TemplateOption.Legend.VertPosition = TemplateOption.Legend.VertPosition + TemplateOption.Legend.TLab(k).VerticalSpace
+                                                If (TemplateOption.Legend.TextLabels(k).ShowVertSpace <> OffOn.Off And i = Startline) Then
+                                                    TemplateOption.Legend.VertPosition = TemplateOption.Legend.VertPosition + TemplateOption.Legend.TextLabels(k).VerticalSpace
                                                 End If
                                             End If
                                             Select Case Pass
@@ -663,20 +663,20 @@ Namespace Reporting
                                     ColumnId = 0
                                     ' Each shown group adds one row, with its own symbol and text.
                                     For i = 1 To TemplateOption.PlotDataSet.NumGroups
-                                        If TemplateOption.Legend.GLab(i).Show Then
+                                        If TemplateOption.Legend.GroupLabels(i).Show Then
                                             'Do here for one line per variable (labtype)
-                                            If Pass = 1 Then LegendLayout.AddLegendSection(ColumnId, TemplateOption.Legend.TLab(k).NewColumn, TemplateOption.Legend)
+                                            If Pass = 1 Then LegendLayout.AddLegendSection(ColumnId, TemplateOption.Legend.TextLabels(k).NewColumn, TemplateOption.Legend)
 
                                             'Set the current line group
                                             LineF.Border.Line.Grp = i
 
                                             'fill in the text structure first,  have they decided to use default text structure
                                             If .CustomFont = OffOn.Off Then
-                                                TxT = TemplateOption.Legend.TLab(0).TxT.Clone
+                                                TxT = TemplateOption.Legend.TextLabels(0).TxT.Clone
 
                                                 Select Case TemplateOption.Legend.TLabColorSource
                                                     Case TextLabelStyle.Custom
-                                                        TxT.Color = TemplateOption.Legend.TLab(0).TxT.Color
+                                                        TxT.Color = TemplateOption.Legend.TextLabels(0).TxT.Color
                                                     ' With the symbol colour source, the text keeps the
                                                     ' colour it took from the shared label.
                                                     Case TextLabelStyle.Symbol
@@ -688,7 +688,7 @@ Namespace Reporting
 
                                             'Complete the text structure
                                             If .CustomLayout = OffOn.Off Then
-                                                AxisScaling.CopyTextLineStyle(TemplateOption.Legend.TLab(0).TxT, TxT)
+                                                AxisScaling.CopyTextLineStyle(TemplateOption.Legend.TextLabels(0).TxT, TxT)
                                             Else
                                                 AxisScaling.CopyTextLineStyle(.TxT, TxT)
                                             End If
@@ -696,7 +696,7 @@ Namespace Reporting
                                             'Now make any modifications to coincide with the legend layout/size
                                             TxT.VertAlign(TxT.LayType) = VertPos.Left
                                             'set the label text
-                                            Select Case TemplateOption.Legend.TLab(k).LabelOrder
+                                            Select Case TemplateOption.Legend.TextLabels(k).LabelOrder
                                                 Case TextLabelOrder.VarParam
                                                     TxT.Text = TemplateOption.Legend.GLab(i).TxT.Text & TemplateOption.Legend.TLab(k).CombiningText & TemplateOption.Legend.TLab(k).TxT.Text
                                                 Case TextLabelOrder.ParamVar
@@ -734,28 +734,28 @@ Namespace Reporting
                                                     WidthText = .TWidth : HeightText = .THeight
 
                                                     'sort out the width
-                                                    If (TemplateOption.Legend.TLab(k).CustomLength = OffOn.Off) Then
-                                                        .LineLength = TemplateOption.Legend.TLab(0).Length
+                                                    If (TemplateOption.Legend.TextLabels(k).CustomLength = OffOn.Off) Then
+                                                        .LineLength = TemplateOption.Legend.TextLabels(0).Length
                                                     Else
-                                                        .LineLength = TemplateOption.Legend.TLab(k).Length
+                                                        .LineLength = TemplateOption.Legend.TextLabels(k).Length
                                                     End If
 
                                                     .LineWidth = LineF.Border.Line.Group(0).Style.Width
                                                     If (TemplateOption.Legend.TLabWidthSource = SourceType.CommonSource) Then
-                                                        .LineWidth = TemplateOption.Legend.TLab(0).Width
+                                                        .LineWidth = TemplateOption.Legend.TextLabels(0).Width
                                                     End If
-                                                    If (TemplateOption.Legend.TLab(k).CustomWidth = OffOn.On) Then
-                                                        .LineWidth = TemplateOption.Legend.TLab(k).Width
+                                                    If (TemplateOption.Legend.TextLabels(k).CustomWidth = OffOn.On) Then
+                                                        .LineWidth = TemplateOption.Legend.TextLabels(k).Width
                                                     End If
 
                                                     'sort out the Symbol properties
-                                                    nmultFact = TemplateOption.Legend.GLab(0).SymbolSize * 0.01
-                                                    If (TemplateOption.Legend.GLab(i).CustomSize = OffOn.Off) Then
+                                                    nmultFact = TemplateOption.Legend.GroupLabels(0).SymbolSize * 0.01
+                                                    If (TemplateOption.Legend.GroupLabels(i).CustomSize = OffOn.Off) Then
                                                         ' Without a custom size the group adds no scaling of
                                                         ' its own.
                                                         nCustomSize = 1
                                                     Else
-                                                        nCustomSize = TemplateOption.Legend.GLab(i).SymbolSize * 0.01
+                                                        nCustomSize = TemplateOption.Legend.GroupLabels(i).SymbolSize * 0.01
                                                     End If
 
                                                     ' For example, HeightText 17 with both factors at 1
@@ -801,7 +801,7 @@ Namespace Reporting
                                                     ' label, because Symbol is a local and starts empty
                                                     ' on every call. The draw and position passes take
                                                     ' it back from SymRadiusTrend.
-                                                    TemplateOption.Legend.GLab(i).SymRadiusTrend = Symbol.Radius
+                                                    TemplateOption.Legend.GroupLabels(i).SymRadiusTrend = Symbol.Radius
                                                 Case LegendLayoutPass.LegendDrawPass
                                                     WidthText = .TWidth : HeightText = .THeight
 
@@ -815,7 +815,7 @@ Namespace Reporting
                                                     LineF.Border.Line.Group(i).Style.Width = .LineWidth
                                                     ' The radius comes from the dimension pass, through
                                                     ' SymRadiusTrend.
-                                                    Symbol.Radius = TemplateOption.Legend.GLab(i).SymRadiusTrend
+                                                    Symbol.Radius = TemplateOption.Legend.GroupLabels(i).SymRadiusTrend
                                                     Symbol.PcntSize = 100
                                                 Case LegendLayoutPass.LegendPositionFullPass
                                                     WidthText = .TWidth : HeightText = .THeight
@@ -825,7 +825,7 @@ Namespace Reporting
                                                     Else
                                                         TitleHeight = 0 : TitleWidth = 0
                                                     End If
-                                                    Symbol.Radius = TemplateOption.Legend.GLab(i).SymRadiusTrend
+                                                    Symbol.Radius = TemplateOption.Legend.GroupLabels(i).SymRadiusTrend
                                                     Symbol.PcntSize = 100
                                                     'sort out the symbol properties
                                                     Select Case TemplateOption.Legend.GLabSymDisplayType
@@ -874,10 +874,10 @@ Namespace Reporting
                                                     ' symbol height. The draw pass stores it as the
                                                     ' entry's symbol width for the column layout.
                                                     WidthSymbol = SpecialFunctions.Add(LineY, StartPos0)
-                                                    If (TemplateOption.Legend.TLab(k).ShowVertSpace <> OffOn.Off) Then
+                                                    If (TemplateOption.Legend.TextLabels(k).ShowVertSpace <> OffOn.Off) Then
                                                         ' The gap is recorded only once, on the entry for
                                                         ' group Startline.
-                                                        If (i = Startline) Then TemplateOption.Legend.Entry(TemplateOption.Legend.EntryId).VerticalSpace = TemplateOption.Legend.TLab(k).VerticalSpace
+                                                        If (i = Startline) Then TemplateOption.Legend.Entry(TemplateOption.Legend.EntryId).VerticalSpace = TemplateOption.Legend.TextLabels(k).VerticalSpace
                                                     End If
                                                 Case LegendLayoutPass.LegendDrawPass
                                                     LineY = .LineLength
@@ -887,8 +887,8 @@ Namespace Reporting
                                                         .Height = TemplateOption.Legend.VertPosition
                                                         .TitleHeight = TitleHeight : .TitleWidth = TitleWidth
                                                         .WidthText = WidthText : .WidthSymbol = WidthSymbol
-                                                        If (TemplateOption.Legend.TLab(k).ShowVertSpace <> OffOn.Off) Then
-                                                            If (i = Startline) Then .VerticalSpace = TemplateOption.Legend.TLab(k).VerticalSpace
+                                                        If (TemplateOption.Legend.TextLabels(k).ShowVertSpace <> OffOn.Off) Then
+                                                            If (i = Startline) Then .VerticalSpace = TemplateOption.Legend.TextLabels(k).VerticalSpace
                                                         End If
                                                     End With
                                                 Case LegendLayoutPass.LegendPositionFullPass
@@ -911,7 +911,7 @@ Namespace Reporting
                                                     ' order.
                                                     YfromTop = TemplateOption.Legend.Top + TemplateOption.Legend.MarginInside(2) + TemplateOption.Legend.SpacingBefore + TemplateOption.Legend.THeightTitle + TemplateOption.Legend.Entry(TemplateOption.Legend.EntryId).Vert
 
-                                                    If (TemplateOption.Legend.TLab(k).CustomTitle = OffOn.On) Then
+                                                    If (TemplateOption.Legend.TextLabels(k).CustomTitle = OffOn.On) Then
                                                         If (i = Endline) Then
                                                             TitleEntryWidth = TemplateOption.Legend.Entry(TemplateOption.Legend.EntryId).WidthEntry
                                                             XfromLeft = TemplateOption.Legend.Left + TemplateOption.Legend.MarginInside(0) + TemplateOption.Legend.Entry(TemplateOption.Legend.EntryId).HortSymbol
@@ -991,7 +991,7 @@ Namespace Reporting
                                             If (TemplateOption.Legend.Orientation = DisplayType.Vertical) Then
                                                 ' The vertical gap follows only the row for group
                                                 ' Startline.
-                                                If (TemplateOption.Legend.TLab(k).ShowVertSpace <> OffOn.Off And i = Startline) Then TemplateOption.Legend.VertPosition = TemplateOption.Legend.VertPosition + TemplateOption.Legend.TLab(k).VerticalSpace
+                                                If (TemplateOption.Legend.TextLabels(k).ShowVertSpace <> OffOn.Off And i = Startline) Then TemplateOption.Legend.VertPosition = TemplateOption.Legend.VertPosition + TemplateOption.Legend.TextLabels(k).VerticalSpace
                                             End If
 
                                             Select Case Pass

@@ -498,17 +498,17 @@ Partial Module KMPlotFileModule
                             ' "Group A" and "Median".
                             Select Case legend.TextLabels(labelIndex).LabelOrder
                                 Case Is = 0
-                                    combiningText = legend.TLab(labelIndex).CombiningText
-                                    variableText = legend.TLab(labelIndex).TxT.Text
+                                    combiningText = legend.TextLabels(labelIndex).CombiningText
+                                    variableText = legend.TextLabels(labelIndex).TxT.Text
                                     labelText = groupText + combiningText + variableText
                                 Case Is = 1
-                                    combiningText = legend.TLab(labelIndex).CombiningText
-                                    variableText = legend.TLab(labelIndex).TxT.Text
+                                    combiningText = legend.TextLabels(labelIndex).CombiningText
+                                    variableText = legend.TextLabels(labelIndex).TxT.Text
                                     labelText = variableText + combiningText + groupText
                                 Case Is = 2
                                     labelText = groupText
                                 Case Is = 3
-                                    variableText = legend.TLab(labelIndex).TxT.Text
+                                    variableText = legend.TextLabels(labelIndex).TxT.Text
                                     labelText = variableText
                             End Select
                             LegendLayout.DrawLegendEntry(1, graphType, labelIndex, entryIndex, labelText, groupId = firstShown, groupId = lastShown, legend, groupFormat, graphics)

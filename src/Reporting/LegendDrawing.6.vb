@@ -477,22 +477,22 @@ Partial Module LegendDrawing
 
                                 For m = 1 To BPStruct.PlotData.NumGroups
 
-                                    If BPStruct.Legend.GLab(m).Show <> 0 Then
+                                    If BPStruct.Legend.GroupLabels(m).Show <> 0 Then
 
                                         If Stage = 1 Then
-                                            LegendLayout.AddLegendSection(i, BPStruct.Legend.TLab(n).NewColumn, BPStruct.Legend)
+                                            LegendLayout.AddLegendSection(i, BPStruct.Legend.TextLabels(n).NewColumn, BPStruct.Legend)
                                         End If
 
                                         ' Each group entry selects its own group on the cloned
                                         ' line.
                                         ThisLine.Line.Grp = m
 
-                                        If BPStruct.Legend.TLab(n).CustomFont = 0 Then
-                                            TextStruct = CType(BPStruct.Legend.TLab(1).TxT.Clone, TextLineStructure)
+                                        If BPStruct.Legend.TextLabels(n).CustomFont = 0 Then
+                                            TextStruct = CType(BPStruct.Legend.TextLabels(1).TxT.Clone, TextLineStructure)
                                             Select Case BPStruct.Legend.TLabColorSource
 
                                                 Case 0
-                                                    TextStruct.Color = BPStruct.Legend.TLab(1).TxT.Color
+                                                    TextStruct.Color = BPStruct.Legend.TextLabels(1).TxT.Color
 
                                                 Case 1
                                                     TextStruct.Color = AxisScaling.GetFillArgb(objLine.Fill)
@@ -500,13 +500,13 @@ Partial Module LegendDrawing
                                             End Select
 
                                         Else
-                                            TextStruct = CType(BPStruct.Legend.TLab(n).TxT.Clone, TextLineStructure)
+                                            TextStruct = CType(BPStruct.Legend.TextLabels(n).TxT.Clone, TextLineStructure)
                                         End If
 
-                                        If BPStruct.Legend.TLab(n).CustomLayout = 0 Then
-                                            AxisScaling.CopyTextLineStyle(BPStruct.Legend.TLab(1).TxT, TextStruct)
+                                        If BPStruct.Legend.TextLabels(n).CustomLayout = 0 Then
+                                            AxisScaling.CopyTextLineStyle(BPStruct.Legend.TextLabels(1).TxT, TextStruct)
                                         Else
-                                            AxisScaling.CopyTextLineStyle(BPStruct.Legend.TLab(n).TxT, TextStruct)
+                                            AxisScaling.CopyTextLineStyle(BPStruct.Legend.TextLabels(n).TxT, TextStruct)
                                         End If
 
                                         TextStruct.VertAlign(TextStruct.LayType) = 0
@@ -515,7 +515,7 @@ Partial Module LegendDrawing
                                         ' 1 reverses that order, 2 is the group only and 3 the
                                         ' type label only. Any other value keeps the text cloned
                                         ' with the style.
-                                        Select Case BPStruct.Legend.TLab(n).LabelOrder
+                                        Select Case BPStruct.Legend.TextLabels(n).LabelOrder
                                             Case 0
                                                 s = BPStruct.Legend.GLab(m).TxT.Text
                                                 Dim CombString As String = BPStruct.Legend.TLab(n).CombiningText
@@ -542,11 +542,11 @@ Partial Module LegendDrawing
 
                                                 BPStruct.Legend.NumEntries += 1
 
-                                                If BPStruct.Legend.TLab(n).CustomTitle = 1 Then
-                                                    ChartRenderer2.MeasureTextLine(TitleStruct, BPStruct.Legend.TLab(n).TitleWidth, BPStruct.Legend.TLab(n).TitleHeight, g)
+                                                If BPStruct.Legend.TextLabels(n).CustomTitle = 1 Then
+                                                    ChartRenderer2.MeasureTextLine(TitleStruct, BPStruct.Legend.TextLabels(n).TitleWidth, BPStruct.Legend.TextLabels(n).TitleHeight, g)
                                                 Else
-                                                    BPStruct.Legend.TLab(n).TitleWidth = 0
-                                                    BPStruct.Legend.TLab(n).TitleHeight = 0
+                                                    BPStruct.Legend.TextLabels(n).TitleWidth = 0
+                                                    BPStruct.Legend.TextLabels(n).TitleHeight = 0
                                                 End If
 
 
@@ -554,68 +554,68 @@ Partial Module LegendDrawing
                                                 ' Later groups record zero title width and height,
                                                 ' so the title is counted once per block.
                                                 If m = CountTitle Then
-                                                    sngTitleHeight = BPStruct.Legend.TLab(n).TitleHeight
-                                                    sngTitleWidth = BPStruct.Legend.TLab(n).TitleWidth
+                                                    sngTitleHeight = BPStruct.Legend.TextLabels(n).TitleHeight
+                                                    sngTitleWidth = BPStruct.Legend.TextLabels(n).TitleWidth
                                                 Else
                                                     sngTitleHeight = 0
                                                     sngTitleWidth = 0
                                                 End If
 
-                                                ChartRenderer2.MeasureTextLine(TextStruct, BPStruct.Legend.TLab(n).TWidth, BPStruct.Legend.TLab(n).THeight, g)
+                                                ChartRenderer2.MeasureTextLine(TextStruct, BPStruct.Legend.TextLabels(n).TWidth, BPStruct.Legend.TextLabels(n).THeight, g)
 
 
-                                                If BPStruct.Legend.TLab(n).THeight > BPStruct.Legend.MaxTHeight Then
-                                                    BPStruct.Legend.MaxTHeight = BPStruct.Legend.TLab(n).THeight
+                                                If BPStruct.Legend.TextLabels(n).THeight > BPStruct.Legend.MaxTHeight Then
+                                                    BPStruct.Legend.MaxTHeight = BPStruct.Legend.TextLabels(n).THeight
                                                 End If
-                                                sngStringWidth = BPStruct.Legend.TLab(n).TWidth
-                                                sngStringHeight = BPStruct.Legend.TLab(n).THeight
+                                                sngStringWidth = BPStruct.Legend.TextLabels(n).TWidth
+                                                sngStringHeight = BPStruct.Legend.TextLabels(n).THeight
 
 
-                                                If BPStruct.Legend.TLab(n).CustomLength = 0 Then
-                                                    BPStruct.Legend.TLab(n).LineLength = BPStruct.Legend.TLab(1).Length
+                                                If BPStruct.Legend.TextLabels(n).CustomLength = 0 Then
+                                                    BPStruct.Legend.TextLabels(n).LineLength = BPStruct.Legend.TextLabels(1).Length
                                                 Else
-                                                    BPStruct.Legend.TLab(n).LineLength = BPStruct.Legend.TLab(n).Length
+                                                    BPStruct.Legend.TextLabels(n).LineLength = BPStruct.Legend.TextLabels(n).Length
                                                 End If
 
                                                 ' Width precedence matches the non-grouped case,
                                                 ' with TLab(1) as the shared source.
-                                                BPStruct.Legend.TLab(n).LineWidth = ThisLine.Line.Group(0).Style.Width
+                                                BPStruct.Legend.TextLabels(n).LineWidth = ThisLine.Line.Group(0).Style.Width
 
 
                                                 If BPStruct.Legend.TLabWidthSource = 1 Then
-                                                    BPStruct.Legend.TLab(n).LineWidth = BPStruct.Legend.TLab(1).Width
+                                                    BPStruct.Legend.TextLabels(n).LineWidth = BPStruct.Legend.TextLabels(1).Width
                                                 End If
 
-                                                If BPStruct.Legend.TLab(n).CustomWidth = 1 Then
-                                                    BPStruct.Legend.TLab(n).LineWidth = BPStruct.Legend.TLab(n).Width
+                                                If BPStruct.Legend.TextLabels(n).CustomWidth = 1 Then
+                                                    BPStruct.Legend.TextLabels(n).LineWidth = BPStruct.Legend.TextLabels(n).Width
                                                 End If
 
                                             Case 2
 
-                                                sngStringWidth = BPStruct.Legend.TLab(n).TWidth
-                                                sngStringHeight = BPStruct.Legend.TLab(n).THeight
+                                                sngStringWidth = BPStruct.Legend.TextLabels(n).TWidth
+                                                sngStringHeight = BPStruct.Legend.TextLabels(n).THeight
 
                                                 'need title dims for first string
                                                 If m = CountTitle Then
-                                                    sngTitleHeight = BPStruct.Legend.TLab(n).TitleHeight
-                                                    sngTitleWidth = BPStruct.Legend.TLab(n).TitleWidth
+                                                    sngTitleHeight = BPStruct.Legend.TextLabels(n).TitleHeight
+                                                    sngTitleWidth = BPStruct.Legend.TextLabels(n).TitleWidth
                                                 Else
                                                     sngTitleHeight = 0
                                                     sngTitleWidth = 0
                                                 End If
 
 
-                                                ThisLine.Line.Group(m).Style.Width = CInt(BPStruct.Legend.TLab(n).LineWidth)
+                                                ThisLine.Line.Group(m).Style.Width = CInt(BPStruct.Legend.TextLabels(n).LineWidth)
 
                                             Case 3
 
-                                                sngStringWidth = BPStruct.Legend.TLab(n).TWidth
-                                                sngStringHeight = BPStruct.Legend.TLab(n).THeight
+                                                sngStringWidth = BPStruct.Legend.TextLabels(n).TWidth
+                                                sngStringHeight = BPStruct.Legend.TextLabels(n).THeight
 
                                                 'need title dims for first string
                                                 If m = CountTitle Then
-                                                    sngTitleHeight = BPStruct.Legend.TLab(n).TitleHeight
-                                                    sngTitleWidth = BPStruct.Legend.TLab(n).TitleWidth
+                                                    sngTitleHeight = BPStruct.Legend.TextLabels(n).TitleHeight
+                                                    sngTitleWidth = BPStruct.Legend.TextLabels(n).TitleWidth
                                                 Else
                                                     sngTitleHeight = 0
                                                     sngTitleWidth = 0
@@ -634,18 +634,18 @@ Partial Module LegendDrawing
 
                                                     Case 1
 
-                                                        GroupEntryHeight = SpecialFunctions.Add(sngStringHeight, BPStruct.Legend.TLab(n).LineWidth * MaxLineHeight)
+                                                        GroupEntryHeight = SpecialFunctions.Add(sngStringHeight, BPStruct.Legend.TextLabels(n).LineWidth * MaxLineHeight)
 
                                                     Case 2, 3
 
-                                                        GroupEntryHeight = SpecialFunctions.Add(BPStruct.Legend.MaxBoxHeight, BPStruct.Legend.TLab(n).LineWidth * MaxLineHeight)
+                                                        GroupEntryHeight = SpecialFunctions.Add(BPStruct.Legend.MaxBoxHeight, BPStruct.Legend.TextLabels(n).LineWidth * MaxLineHeight)
 
                                                 End Select
 
 
                                             Case 1
 
-                                                GroupEntryHeight = SpecialFunctions.Add(sngStringHeight, BPStruct.Legend.TLab(n).LineWidth * MaxLineHeight)
+                                                GroupEntryHeight = SpecialFunctions.Add(sngStringHeight, BPStruct.Legend.TextLabels(n).LineWidth * MaxLineHeight)
 
                                         End Select
 
@@ -653,18 +653,18 @@ Partial Module LegendDrawing
 
                                             Case 1
 
-                                                If BPStruct.Legend.TLab(n).ShowVertSpace <> 0 Then
+                                                If BPStruct.Legend.TextLabels(n).ShowVertSpace <> 0 Then
                                                     ' Only the last shown group stores the label's
                                                     ' VerticalSpace.
                                                     If m = CountEntries Then
-                                                        BPStruct.Legend.Entry(BPStruct.Legend.EntryId).VerticalSpace = BPStruct.Legend.TLab(n).VerticalSpace
+                                                        BPStruct.Legend.Entry(BPStruct.Legend.EntryId).VerticalSpace = BPStruct.Legend.TextLabels(n).VerticalSpace
                                                     End If
 
                                                 End If
 
                                             Case 2
 
-                                                Dim LineLength As Single = BPStruct.Legend.TLab(n).LineLength
+                                                Dim LineLength As Single = BPStruct.Legend.TextLabels(n).LineLength
 
                                                 With BPStruct.Legend.Entry(BPStruct.Legend.EntryId)
 
@@ -674,9 +674,9 @@ Partial Module LegendDrawing
                                                     .WidthText = sngStringWidth
                                                     .WidthSymbol = LineLength
 
-                                                    If BPStruct.Legend.TLab(n).ShowVertSpace <> 0 Then
+                                                    If BPStruct.Legend.TextLabels(n).ShowVertSpace <> 0 Then
                                                         If m = CountEntries Then
-                                                            .VerticalSpace = BPStruct.Legend.TLab(n).VerticalSpace
+                                                            .VerticalSpace = BPStruct.Legend.TextLabels(n).VerticalSpace
                                                         End If
                                                     End If
 
@@ -684,12 +684,12 @@ Partial Module LegendDrawing
 
                                             Case 3
 
-                                                Dim LineLength As Integer = CInt(BPStruct.Legend.TLab(n).LineLength)
+                                                Dim LineLength As Integer = CInt(BPStruct.Legend.TextLabels(n).LineLength)
 
-                                                ThisLine.Line.Group(0).Style.Width = CInt(BPStruct.Legend.TLab(n).LineWidth)
+                                                ThisLine.Line.Group(0).Style.Width = CInt(BPStruct.Legend.TextLabels(n).LineWidth)
                                                 ' Both group 0 and group m of the clone get the
                                                 ' resolved width before drawing.
-                                                ThisLine.Line.Group(m).Style.Width = CInt(BPStruct.Legend.TLab(n).LineWidth)
+                                                ThisLine.Line.Group(m).Style.Width = CInt(BPStruct.Legend.TextLabels(n).LineWidth)
 
                                                 Dim HeightSymbol As Single
                                                 If BPStruct.Legend.Orientation = 1 Then
@@ -710,7 +710,7 @@ Partial Module LegendDrawing
                                                 TextStartY = CInt(BPStruct.Legend.Top + BPStruct.Legend.MarginInside(2) _
                                                                   + BPStruct.Legend.THeightTitle + BPStruct.Legend.SpacingBefore + BPStruct.Legend.Entry(BPStruct.Legend.EntryId).Vert)
 
-                                                If BPStruct.Legend.TLab(n).CustomTitle = 1 Then
+                                                If BPStruct.Legend.TextLabels(n).CustomTitle = 1 Then
 
                                                     ' The title is drawn once, above the first shown
                                                     ' group.
@@ -784,8 +784,8 @@ Partial Module LegendDrawing
                                         If BPStruct.Legend.Orientation = 0 Then
                                             ' The extra vertical space follows only the last shown
                                             ' group.
-                                            If BPStruct.Legend.TLab(n).ShowVertSpace <> 0 And m = CountEntries Then
-                                                BPStruct.Legend.VertPosition = BPStruct.Legend.VertPosition + BPStruct.Legend.TLab(n).VerticalSpace
+                                            If BPStruct.Legend.TextLabels(n).ShowVertSpace <> 0 And m = CountEntries Then
+                                                BPStruct.Legend.VertPosition = BPStruct.Legend.VertPosition + BPStruct.Legend.TextLabels(n).VerticalSpace
                                             End If
                                         End If
 
@@ -814,10 +814,10 @@ Partial Module LegendDrawing
 
                                 For m = 1 To BPStruct.PlotData.NumGroups
 
-                                    If BPStruct.Legend.GLab(m).Show <> 0 Then
+                                    If BPStruct.Legend.GroupLabels(m).Show <> 0 Then
 
                                         If Stage = 1 Then
-                                            LegendLayout.AddLegendSection(i, BPStruct.Legend.TLab(n).NewColumn, BPStruct.Legend)
+                                            LegendLayout.AddLegendSection(i, BPStruct.Legend.TextLabels(n).NewColumn, BPStruct.Legend)
                                         End If
 
                                         ThisLine.Line.Grp = m
@@ -829,14 +829,14 @@ Partial Module LegendDrawing
                                         ' in each stage.
                                         symbol = AxisHelper.FormatSymbol(m, BPStruct.Box.Side(0).OutlierMildSymbols)
 
-                                        If BPStruct.Legend.TLab(n).CustomFont = 0 Then
+                                        If BPStruct.Legend.TextLabels(n).CustomFont = 0 Then
                                             ' In this branch the default text style and colour
                                             ' come from TLab(0).
-                                            TextStruct = CType(BPStruct.Legend.TLab(0).TxT.Clone, TextLineStructure)
+                                            TextStruct = CType(BPStruct.Legend.TextLabels(0).TxT.Clone, TextLineStructure)
                                             Select Case BPStruct.Legend.TLabColorSource
 
                                                 Case 0
-                                                    TextStruct.Color = BPStruct.Legend.TLab(0).TxT.Color
+                                                    TextStruct.Color = BPStruct.Legend.TextLabels(0).TxT.Color
 
                                                 Case 1
                                                     ' When colour follows the line, each group's colour
@@ -846,18 +846,18 @@ Partial Module LegendDrawing
                                                     TextStruct.Transparency = objLine.Transparency
                                             End Select
                                         Else
-                                            TextStruct = CType(BPStruct.Legend.TLab(n).TxT.Clone, TextLineStructure)
+                                            TextStruct = CType(BPStruct.Legend.TextLabels(n).TxT.Clone, TextLineStructure)
                                         End If
 
-                                        If BPStruct.Legend.TLab(n).CustomLayout = 0 Then
-                                            AxisScaling.CopyTextLineStyle(BPStruct.Legend.TLab(0).TxT, TextStruct)
+                                        If BPStruct.Legend.TextLabels(n).CustomLayout = 0 Then
+                                            AxisScaling.CopyTextLineStyle(BPStruct.Legend.TextLabels(0).TxT, TextStruct)
                                         Else
-                                            AxisScaling.CopyTextLineStyle(BPStruct.Legend.TLab(n).TxT, TextStruct)
+                                            AxisScaling.CopyTextLineStyle(BPStruct.Legend.TextLabels(n).TxT, TextStruct)
                                         End If
 
                                         TextStruct.VertAlign(TextStruct.LayType) = 0
 
-                                        Select Case BPStruct.Legend.TLab(n).LabelOrder
+                                        Select Case BPStruct.Legend.TextLabels(n).LabelOrder
 
                                             Case 0
                                                 Dim GLabelString As String = BPStruct.Legend.GLab(m).TxT.Text
@@ -883,52 +883,52 @@ Partial Module LegendDrawing
 
                                                 BPStruct.Legend.NumEntries += 1
 
-                                                If BPStruct.Legend.TLab(n).CustomTitle = 1 Then
-                                                    ChartRenderer2.MeasureTextLine(TitleStruct, BPStruct.Legend.TLab(n).TitleWidth, BPStruct.Legend.TLab(n).TitleHeight, g)
+                                                If BPStruct.Legend.TextLabels(n).CustomTitle = 1 Then
+                                                    ChartRenderer2.MeasureTextLine(TitleStruct, BPStruct.Legend.TextLabels(n).TitleWidth, BPStruct.Legend.TextLabels(n).TitleHeight, g)
                                                 Else
-                                                    BPStruct.Legend.TLab(n).TitleWidth = 0
-                                                    BPStruct.Legend.TLab(n).TitleHeight = 0
+                                                    BPStruct.Legend.TextLabels(n).TitleWidth = 0
+                                                    BPStruct.Legend.TextLabels(n).TitleHeight = 0
                                                 End If
 
                                                 If m = CountTitle Then
-                                                    sngTitleHeight = BPStruct.Legend.TLab(n).TitleHeight
-                                                    sngTitleWidth = BPStruct.Legend.TLab(n).TitleWidth
+                                                    sngTitleHeight = BPStruct.Legend.TextLabels(n).TitleHeight
+                                                    sngTitleWidth = BPStruct.Legend.TextLabels(n).TitleWidth
                                                 Else
                                                     sngTitleHeight = 0
                                                     sngTitleWidth = 0
                                                 End If
 
-                                                ChartRenderer2.MeasureTextLine(TextStruct, BPStruct.Legend.TLab(n).TWidth, BPStruct.Legend.TLab(n).THeight, g)
+                                                ChartRenderer2.MeasureTextLine(TextStruct, BPStruct.Legend.TextLabels(n).TWidth, BPStruct.Legend.TextLabels(n).THeight, g)
 
 
-                                                If BPStruct.Legend.TLab(n).THeight > BPStruct.Legend.MaxTHeight Then
-                                                    BPStruct.Legend.MaxTHeight = BPStruct.Legend.TLab(n).THeight
+                                                If BPStruct.Legend.TextLabels(n).THeight > BPStruct.Legend.MaxTHeight Then
+                                                    BPStruct.Legend.MaxTHeight = BPStruct.Legend.TextLabels(n).THeight
                                                 End If
-                                                sngStringWidth = BPStruct.Legend.TLab(n).TWidth
-                                                sngStringHeight = BPStruct.Legend.TLab(n).THeight
+                                                sngStringWidth = BPStruct.Legend.TextLabels(n).TWidth
+                                                sngStringHeight = BPStruct.Legend.TextLabels(n).THeight
 
 
-                                                If BPStruct.Legend.TLab(n).CustomLength = 0 Then
-                                                    BPStruct.Legend.TLab(n).LineLength = BPStruct.Legend.TLab(0).Length
+                                                If BPStruct.Legend.TextLabels(n).CustomLength = 0 Then
+                                                    BPStruct.Legend.TextLabels(n).LineLength = BPStruct.Legend.TextLabels(0).Length
                                                 Else
-                                                    BPStruct.Legend.TLab(n).LineLength = BPStruct.Legend.TLab(n).Length
+                                                    BPStruct.Legend.TextLabels(n).LineLength = BPStruct.Legend.TextLabels(n).Length
                                                 End If
 
-                                                BPStruct.Legend.TLab(n).LineWidth = ThisLine.Line.Group(0).Style.Width
-                                                If BPStruct.Legend.TLabWidthSource = 1 Then BPStruct.Legend.TLab(n).LineWidth = BPStruct.Legend.TLab(0).Width
-                                                If BPStruct.Legend.TLab(n).CustomWidth = 1 Then BPStruct.Legend.TLab(n).LineWidth = BPStruct.Legend.TLab(n).Width
+                                                BPStruct.Legend.TextLabels(n).LineWidth = ThisLine.Line.Group(0).Style.Width
+                                                If BPStruct.Legend.TLabWidthSource = 1 Then BPStruct.Legend.TextLabels(n).LineWidth = BPStruct.Legend.TextLabels(0).Width
+                                                If BPStruct.Legend.TextLabels(n).CustomWidth = 1 Then BPStruct.Legend.TextLabels(n).LineWidth = BPStruct.Legend.TextLabels(n).Width
 
 
                                                 ' GLab(0).SymbolSize is a percentage applied to
                                                 ' every group. A group's own SymbolSize multiplies
                                                 ' it only when that group has CustomSize set.
-                                                Dim BaseSizeFactor As Single = CSng(BPStruct.Legend.GLab(0).SymbolSize * 0.01)
+                                                Dim BaseSizeFactor As Single = CSng(BPStruct.Legend.GroupLabels(0).SymbolSize * 0.01)
                                                 Dim intSizeFactor As Single
 
-                                                If BPStruct.Legend.GLab(m).CustomSize = 0 Then
+                                                If BPStruct.Legend.GroupLabels(m).CustomSize = 0 Then
                                                     intSizeFactor = 1
                                                 Else
-                                                    intSizeFactor = CSng(BPStruct.Legend.GLab(m).SymbolSize * 0.01)
+                                                    intSizeFactor = CSng(BPStruct.Legend.GroupLabels(m).SymbolSize * 0.01)
                                                 End If
 
                                                 ' Fallback radius from text height. Text 17 high,
@@ -983,42 +983,42 @@ Partial Module LegendDrawing
                                                 ' because FormatSymbol builds a fresh symbol on
                                                 ' every pass. Stages 2 and 3 restore this value
                                                 ' instead of recomputing it from text height.
-                                                BPStruct.Legend.GLab(m).SymRadiusTrend = symbol.Radius
+                                                BPStruct.Legend.GroupLabels(m).SymRadiusTrend = symbol.Radius
 
                                             Case 2
 
-                                                sngStringWidth = BPStruct.Legend.TLab(n).TWidth
-                                                sngStringHeight = BPStruct.Legend.TLab(n).THeight
+                                                sngStringWidth = BPStruct.Legend.TextLabels(n).TWidth
+                                                sngStringHeight = BPStruct.Legend.TextLabels(n).THeight
 
                                                 'need title dims for first string
                                                 If m = CountTitle Then
-                                                    sngTitleHeight = BPStruct.Legend.TLab(n).TitleHeight
-                                                    sngTitleWidth = BPStruct.Legend.TLab(n).TitleWidth
+                                                    sngTitleHeight = BPStruct.Legend.TextLabels(n).TitleHeight
+                                                    sngTitleWidth = BPStruct.Legend.TextLabels(n).TitleWidth
                                                 Else
                                                     sngTitleHeight = 0
                                                     sngTitleWidth = 0
                                                 End If
 
-                                                ThisLine.Line.Group(m).Style.Width = CInt(BPStruct.Legend.TLab(n).LineWidth)
+                                                ThisLine.Line.Group(m).Style.Width = CInt(BPStruct.Legend.TextLabels(n).LineWidth)
 
-                                                symbol.Radius = BPStruct.Legend.GLab(m).SymRadiusTrend
+                                                symbol.Radius = BPStruct.Legend.GroupLabels(m).SymRadiusTrend
                                                 symbol.PcntSize = 100
 
                                             Case 3
 
-                                                sngStringWidth = BPStruct.Legend.TLab(n).TWidth
-                                                sngStringHeight = BPStruct.Legend.TLab(n).THeight
+                                                sngStringWidth = BPStruct.Legend.TextLabels(n).TWidth
+                                                sngStringHeight = BPStruct.Legend.TextLabels(n).THeight
 
                                                 'need title dims for first string
                                                 If m = CountTitle Then
-                                                    sngTitleHeight = BPStruct.Legend.TLab(n).TitleHeight
-                                                    sngTitleWidth = BPStruct.Legend.TLab(n).TitleWidth
+                                                    sngTitleHeight = BPStruct.Legend.TextLabels(n).TitleHeight
+                                                    sngTitleWidth = BPStruct.Legend.TextLabels(n).TitleWidth
                                                 Else
                                                     sngTitleHeight = 0
                                                     sngTitleWidth = 0
                                                 End If
 
-                                                symbol.Radius = BPStruct.Legend.GLab(m).SymRadiusTrend
+                                                symbol.Radius = BPStruct.Legend.GroupLabels(m).SymRadiusTrend
                                                 symbol.PcntSize = 100
 
                                                 ' The shape and border overrides from stage 1 are
@@ -1043,13 +1043,13 @@ Partial Module LegendDrawing
                                                 Select Case Stage
 
                                                     Case 1
-                                                        SymbolEntryHeight = SpecialFunctions.Add(sngStringHeight, BPStruct.Legend.TLab(n).LineWidth * MaxLineHeight)
+                                                        SymbolEntryHeight = SpecialFunctions.Add(sngStringHeight, BPStruct.Legend.TextLabels(n).LineWidth * MaxLineHeight)
                                                         ' SpacingHeight is the text height plus 2.8 radii.
                                                         ' Text 14 high with radius 5 gives 14 + 14 = 28.
                                                         SpacingHeight = CSng(SpecialFunctions.Add(sngStringHeight, symbol.Radius * 2.8))
 
                                                     Case 2, 3
-                                                        SymbolEntryHeight = SpecialFunctions.Add(BPStruct.Legend.MaxBoxHeight, BPStruct.Legend.TLab(n).LineWidth * MaxLineHeight)
+                                                        SymbolEntryHeight = SpecialFunctions.Add(BPStruct.Legend.MaxBoxHeight, BPStruct.Legend.TextLabels(n).LineWidth * MaxLineHeight)
                                                         SpacingHeight = CSng(SpecialFunctions.Add(sngStringHeight, symbol.Radius * 2.8))
 
                                                 End Select
@@ -1057,7 +1057,7 @@ Partial Module LegendDrawing
 
                                             Case 1
 
-                                                SymbolEntryHeight = SpecialFunctions.Add(sngStringHeight, BPStruct.Legend.TLab(n).LineWidth * MaxLineHeight)
+                                                SymbolEntryHeight = SpecialFunctions.Add(sngStringHeight, BPStruct.Legend.TextLabels(n).LineWidth * MaxLineHeight)
                                                 SpacingHeight = CSng(SpecialFunctions.Add(sngStringHeight, symbol.Radius * 2.8))
 
 
@@ -1073,17 +1073,17 @@ Partial Module LegendDrawing
 
                                             Case 1
 
-                                                Dim LineLength As Single = BPStruct.Legend.TLab(n).LineLength
+                                                Dim LineLength As Single = BPStruct.Legend.TextLabels(n).LineLength
                                                 Dim HeightSymbol As Single = SpecialFunctions.Add(LineLength, diameter)
 
-                                                If BPStruct.Legend.TLab(n).ShowVertSpace <> 0 Then
+                                                If BPStruct.Legend.TextLabels(n).ShowVertSpace <> 0 Then
                                                     If m = CountEntries Then
-                                                        BPStruct.Legend.Entry(BPStruct.Legend.EntryId).VerticalSpace = BPStruct.Legend.TLab(n).VerticalSpace
+                                                        BPStruct.Legend.Entry(BPStruct.Legend.EntryId).VerticalSpace = BPStruct.Legend.TextLabels(n).VerticalSpace
                                                     End If
                                                 End If
 
                                             Case 2
-                                                Dim LineLength As Single = BPStruct.Legend.TLab(n).LineLength
+                                                Dim LineLength As Single = BPStruct.Legend.TextLabels(n).LineLength
                                                 Dim HeightSymbol As Single = SpecialFunctions.Add(LineLength, diameter)
 
                                                 With BPStruct.Legend.Entry(BPStruct.Legend.EntryId)
@@ -1096,18 +1096,18 @@ Partial Module LegendDrawing
                                                     ' plus that half spacing. A 30 long line with
                                                     ' SpacingHeight 28 reserves 44.
                                                     .WidthSymbol = HeightSymbol
-                                                    If BPStruct.Legend.TLab(n).ShowVertSpace <> 0 Then
+                                                    If BPStruct.Legend.TextLabels(n).ShowVertSpace <> 0 Then
                                                         If m = CountEntries Then
-                                                            .VerticalSpace = BPStruct.Legend.TLab(n).VerticalSpace
+                                                            .VerticalSpace = BPStruct.Legend.TextLabels(n).VerticalSpace
                                                         End If
                                                     End If
 
                                                 End With
 
                                             Case 3
-                                                ThisLine.Line.Group(m).Style.Width = CInt(BPStruct.Legend.TLab(n).LineWidth)
-                                                ThisLine.Line.Group(0).Style.Width = CInt(BPStruct.Legend.TLab(n).LineWidth)
-                                                Dim LineLength As Single = BPStruct.Legend.TLab(n).LineLength
+                                                ThisLine.Line.Group(m).Style.Width = CInt(BPStruct.Legend.TextLabels(n).LineWidth)
+                                                ThisLine.Line.Group(0).Style.Width = CInt(BPStruct.Legend.TextLabels(n).LineWidth)
+                                                Dim LineLength As Single = BPStruct.Legend.TextLabels(n).LineLength
 
                                                 ' This is the full entry height: line part plus
                                                 ' symbol spacing.
@@ -1125,7 +1125,7 @@ Partial Module LegendDrawing
                                                                   + BPStruct.Legend.THeightTitle + BPStruct.Legend.Entry(BPStruct.Legend.EntryId).Vert)
 
                                                 ' The title belongs to the first shown group only.
-                                                If BPStruct.Legend.TLab(n).CustomTitle = 1 AndAlso m = CountTitle Then
+                                                If BPStruct.Legend.TextLabels(n).CustomTitle = 1 AndAlso m = CountTitle Then
 
                                                     Dim TitleEndX As Single = BPStruct.Legend.Entry(BPStruct.Legend.EntryId).WidthEntry
                                                     Dim TitleStartX As Single = BPStruct.Legend.Left + BPStruct.Legend.MarginInside(0) + BPStruct.Legend.Entry(BPStruct.Legend.EntryId).HortSymbol
@@ -1216,8 +1216,8 @@ Partial Module LegendDrawing
                                         BPStruct.Legend.VertPosition += BPStruct.Legend.SpacingBefore + BPStruct.Legend.SpacingAfter
 
                                         If BPStruct.Legend.Orientation = 0 Then
-                                            If BPStruct.Legend.TLab(n).ShowVertSpace <> 0 And m = CountEntries Then
-                                                BPStruct.Legend.VertPosition = BPStruct.Legend.VertPosition + BPStruct.Legend.TLab(n).VerticalSpace
+                                            If BPStruct.Legend.TextLabels(n).ShowVertSpace <> 0 And m = CountEntries Then
+                                                BPStruct.Legend.VertPosition = BPStruct.Legend.VertPosition + BPStruct.Legend.TextLabels(n).VerticalSpace
                                             End If
                                         End If
 

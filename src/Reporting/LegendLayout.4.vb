@@ -85,16 +85,16 @@ Partial Module LegendLayout
 									Select Case Legend.TextLabels(Lo).LabelOrder
 										Case 0
 											OutString = ""
-											OutString1 = Legend.TLab(Lo).TxT.Text
+											OutString1 = Legend.TextLabels(Lo).TxT.Text
 											LegendAdd = LegendPrefix & OutString & OutString1
 										Case 1
 											OutString = ""
-											OutString1 = Legend.TLab(Lo).TxT.Text
+											OutString1 = Legend.TextLabels(Lo).TxT.Text
 											LegendAdd = OutString1 & OutString & LegendPrefix
 										Case 2
 											LegendAdd = LegendPrefix
 										Case 3
-											OutString1 = Legend.TLab(Lo).TxT.Text
+											OutString1 = Legend.TextLabels(Lo).TxT.Text
 
 											LegendAdd = OutString1
 

@@ -418,20 +418,20 @@ Namespace Reporting
                               '-----------------------------------
                               columnIndex = 0
                               For groupIndex = 1 To plot.PD.NumGroups
-                                 If plot.Legend.GLab(groupIndex).Show <> 0 Then
+                                 If plot.Legend.GroupLabels(groupIndex).Show <> 0 Then
                                     'switch to next column if wanted
                                     If pass = 1 Then
-                                       LegendLayout.AddLegendSection(columnIndex, plot.Legend.TLab(labelIndex).NewColumn, plot.Legend)
+                                       LegendLayout.AddLegendSection(columnIndex, plot.Legend.TextLabels(labelIndex).NewColumn, plot.Legend)
                                     End If
                                     ' Grp selects which group's line style applies to this entry.
                                     lineEntry.Line.Grp = groupIndex
 
                                     'text symbol
                                     If .CustomFont = 0 Then
-                                       entryText = CType(plot.Legend.TLab(1).TxT.Clone, LegendStructures.TextLineStructure)
+                                       entryText = CType(plot.Legend.TextLabels(1).TxT.Clone, LegendStructures.TextLineStructure)
                                        Select Case plot.Legend.TLabColorSource
                                           Case 0
-                                             entryText.Color = plot.Legend.TLab(1).TxT.Color
+                                             entryText.Color = plot.Legend.TextLabels(1).TxT.Color
                                           Case 1
                                              entryText.Color = AxisScaling.GetFillArgb(lineFormat.Fill)
                                              entryText.Transparency = lineFormat.Transparency
@@ -441,7 +441,7 @@ Namespace Reporting
                                     End If
 
                                     If .CustomLayout = 0 Then
-                                       AxisScaling.CopyTextLineStyle(plot.Legend.TLab(1).TxT, entryText)
+                                       AxisScaling.CopyTextLineStyle(plot.Legend.TextLabels(1).TxT, entryText)
                                     Else
                                        AxisScaling.CopyTextLineStyle(.TxT, entryText)
                                     End If
@@ -450,7 +450,7 @@ Namespace Reporting
                                     ' "Median" give "A - Median" for order 0 and "Median - A" for
                                     ' order 1. Any other order keeps the text from the cloned
                                     ' template.
-                                    Select Case plot.Legend.TLab(labelIndex).LabelOrder
+                                    Select Case plot.Legend.TextLabels(labelIndex).LabelOrder
                                        Case 0 'group order first
                                           groupText = plot.Legend.GLab(groupIndex).TxT.Text
                                           joinText = plot.Legend.TLab(labelIndex).CombiningText
@@ -495,17 +495,17 @@ Namespace Reporting
                                           End If
                                           textWidth = .TWidth
                                           textHeight = .THeight
-                                          If plot.Legend.TLab(labelIndex).CustomLength = 0 Then
-                                             .LineLength = plot.Legend.TLab(1).Length
+                                          If plot.Legend.TextLabels(labelIndex).CustomLength = 0 Then
+                                             .LineLength = plot.Legend.TextLabels(1).Length
                                           Else
-                                             .LineLength = plot.Legend.TLab(labelIndex).Length
+                                             .LineLength = plot.Legend.TextLabels(labelIndex).Length
                                           End If
                                           .LineWidth = lineEntry.Line.Group(0).Style.Width
                                           If plot.Legend.TLabWidthSource = 1 Then
-                                             .LineWidth = plot.Legend.TLab(1).Width
+                                             .LineWidth = plot.Legend.TextLabels(1).Width
                                           End If
-                                          If plot.Legend.TLab(labelIndex).CustomWidth = 1 Then
-                                             .LineWidth = plot.Legend.TLab(labelIndex).Width
+                                          If plot.Legend.TextLabels(labelIndex).CustomWidth = 1 Then
+                                             .LineWidth = plot.Legend.TextLabels(labelIndex).Width
                                           End If
                                        Case 2
                                           textWidth = .TWidth
@@ -549,13 +549,13 @@ Namespace Reporting
 
                                     Select Case pass
                                        Case 1
-                                          If (plot.Legend.TLab(labelIndex).ShowVertSpace <> 0) Then
+                                          If (plot.Legend.TextLabels(labelIndex).ShowVertSpace <> 0) Then
                                              'vertspace only once
                                              If groupIndex = lastGroup Then
                                                 ' The gap belongs after the whole block of group
                                                 ' entries for this label, so it is stored only on
                                                 ' the last shown group.
-                                                plot.Legend.Entry(plot.Legend.EntryId).VerticalSpace = plot.Legend.TLab(labelIndex).VerticalSpace
+                                                plot.Legend.Entry(plot.Legend.EntryId).VerticalSpace = plot.Legend.TextLabels(labelIndex).VerticalSpace
                                              End If
                                           End If
 
@@ -567,10 +567,10 @@ Namespace Reporting
                                              .TitleWidth = titleWidth
                                              .WidthText = textWidth
                                              .WidthSymbol = symbolWidth
-                                             If (plot.Legend.TLab(labelIndex).ShowVertSpace <> 0) Then
+                                             If (plot.Legend.TextLabels(labelIndex).ShowVertSpace <> 0) Then
                                                 'vertspace only once
                                                 If groupIndex = lastGroup Then
-                                                   .VerticalSpace = plot.Legend.TLab(labelIndex).VerticalSpace
+                                                   .VerticalSpace = plot.Legend.TextLabels(labelIndex).VerticalSpace
                                                 End If
                                              End If
                                           End With
@@ -593,7 +593,7 @@ Namespace Reporting
                                                            plot.Legend.Entry(plot.Legend.EntryId).Vert)
 
                                           'do we have title ?
-                                          If (plot.Legend.TLab(labelIndex).CustomTitle = 1) AndAlso (groupIndex = firstGroup) Then
+                                          If (plot.Legend.TextLabels(labelIndex).CustomTitle = 1) AndAlso (groupIndex = firstGroup) Then
                                              titleBoxWidth = plot.Legend.Entry(plot.Legend.EntryId).WidthEntry
                                              'use the combined width for the title
                                              'x
@@ -648,9 +648,9 @@ Namespace Reporting
                                     'add also skipping margin inside and before space
                                     plot.Legend.VertPosition = plot.Legend.VertPosition + (plot.Legend.SpacingBefore + plot.Legend.SpacingAfter) 'add skip of the complete entry
                                     If (plot.Legend.Orientation = 0) AndAlso _
-                                       ((plot.Legend.TLab(labelIndex).ShowVertSpace <> 0) And (groupIndex = lastGroup)) Then
+                                       ((plot.Legend.TextLabels(labelIndex).ShowVertSpace <> 0) And (groupIndex = lastGroup)) Then
                                        'add vertical space between lines if necessary only once per label line
-                                       plot.Legend.VertPosition += plot.Legend.TLab(labelIndex).VerticalSpace
+                                       plot.Legend.VertPosition += plot.Legend.TextLabels(labelIndex).VerticalSpace
                                     End If
 
                                     'adjust legend max box height within the entry for column splitting
@@ -679,10 +679,10 @@ Namespace Reporting
                               '-------------------------------------------
                               columnIndex = 0
                               For groupIndex = 1 To plot.PD.NumGroups
-                                 If plot.Legend.GLab(groupIndex).Show <> 0 Then
+                                 If plot.Legend.GroupLabels(groupIndex).Show <> 0 Then
                                     'switch to next column if wanted
                                     If pass = 1 Then
-                                       LegendLayout.AddLegendSection(columnIndex, plot.Legend.TLab(labelIndex).NewColumn, plot.Legend)
+                                       LegendLayout.AddLegendSection(columnIndex, plot.Legend.TextLabels(labelIndex).NewColumn, plot.Legend)
                                     End If
                                     lineEntry.Line.Grp = groupIndex
 
@@ -692,10 +692,10 @@ Namespace Reporting
                                     'set text font for actual labelline
                                     If .CustomFont = 0 Then
                                        ' In this branch, TLab(0) is the font and layout template.
-                                       entryText = CType(plot.Legend.TLab(0).TxT.Clone, LegendStructures.TextLineStructure)
+                                       entryText = CType(plot.Legend.TextLabels(0).TxT.Clone, LegendStructures.TextLineStructure)
                                        Select Case plot.Legend.TLabColorSource
                                           Case 0
-                                             entryText.Color = plot.Legend.TLab(0).TxT.Color
+                                             entryText.Color = plot.Legend.TextLabels(0).TxT.Color
                                           Case 1
                                              lineFormat = AxisHelper.ResolveLineFormat(groupIndex, lineEntry.Line, plot.Box.Side(0).OutlierMildSymbols)
                                              entryText.Color = AxisScaling.GetFillArgb(lineFormat.Fill)
@@ -706,12 +706,12 @@ Namespace Reporting
                                     End If
 
                                     If .CustomLayout = 0 Then
-                                       AxisScaling.CopyTextLineStyle(plot.Legend.TLab(0).TxT, entryText)
+                                       AxisScaling.CopyTextLineStyle(plot.Legend.TextLabels(0).TxT, entryText)
                                     Else
                                        AxisScaling.CopyTextLineStyle(.TxT, entryText)
                                     End If
                                     entryText.VertAlign(entryText.LayType) = 0
-                                    Select Case plot.Legend.TLab(labelIndex).LabelOrder
+                                    Select Case plot.Legend.TextLabels(labelIndex).LabelOrder
                                        Case 0
                                           groupText = plot.Legend.GLab(groupIndex).TxT.Text
                                           joinText = plot.Legend.TLab(labelIndex).CombiningText
@@ -755,25 +755,25 @@ Namespace Reporting
                                           End If
                                           textWidth = .TWidth
                                           textHeight = .THeight
-                                          If plot.Legend.TLab(labelIndex).CustomLength = 0 Then
-                                             .LineLength = plot.Legend.TLab(0).Length
+                                          If plot.Legend.TextLabels(labelIndex).CustomLength = 0 Then
+                                             .LineLength = plot.Legend.TextLabels(0).Length
                                           Else
-                                             .LineLength = plot.Legend.TLab(labelIndex).Length
+                                             .LineLength = plot.Legend.TextLabels(labelIndex).Length
                                           End If
                                           .LineWidth = lineEntry.Line.Group(0).Style.Width
                                           If plot.Legend.TLabWidthSource = 1 Then
-                                             .LineWidth = plot.Legend.TLab(0).Width
+                                             .LineWidth = plot.Legend.TextLabels(0).Width
                                           End If
-                                          If plot.Legend.TLab(labelIndex).CustomWidth = 1 Then
-                                             .LineWidth = plot.Legend.TLab(labelIndex).Width
+                                          If plot.Legend.TextLabels(labelIndex).CustomWidth = 1 Then
+                                             .LineWidth = plot.Legend.TextLabels(labelIndex).Width
                                           End If
 
                                           'set symbol height
-                                          legendScale = CSng(plot.Legend.GLab(0).SymbolSize * 0.01)
-                                          If plot.Legend.GLab(groupIndex).CustomSize = 0 Then
+                                          legendScale = CSng(plot.Legend.GroupLabels(0).SymbolSize * 0.01)
+                                          If plot.Legend.GroupLabels(groupIndex).CustomSize = 0 Then
                                              groupScale = 1
                                           Else
-                                             groupScale = CSng(plot.Legend.GLab(groupIndex).SymbolSize * 0.01)
+                                             groupScale = CSng(plot.Legend.GroupLabels(groupIndex).SymbolSize * 0.01)
                                           End If
                                           ' For example, text height 17 with both scales at 1
                                           ' gives a radius of 5.
@@ -823,7 +823,7 @@ Namespace Reporting
                                           ' Passes 2 and 3 never recompute the symbol radius. They
                                           ' read this stored value back, so any change to symbol
                                           ' scaling must be made here in pass 1.
-                                          plot.Legend.GLab(groupIndex).SymRadiusTrend = symbol.Radius
+                                          plot.Legend.GroupLabels(groupIndex).SymRadiusTrend = symbol.Radius
 
                                        Case 2
                                           textWidth = .TWidth
@@ -838,7 +838,7 @@ Namespace Reporting
                                           lineEntry.Line.Group(groupIndex).Style.Width = CInt(.LineWidth)
                                           'set symbol height
                                           'symbol height stored before in plotdraw boxes_draw routine
-                                          symbol.Radius = plot.Legend.GLab(groupIndex).SymRadiusTrend
+                                          symbol.Radius = plot.Legend.GroupLabels(groupIndex).SymRadiusTrend
                                           symbol.PcntSize = 100
 
                                        Case 3
@@ -853,7 +853,7 @@ Namespace Reporting
                                           End If
                                           'set symbol height
                                           'symbol height stored before in plotdraw boxes_draw routine
-                                          symbol.Radius = plot.Legend.GLab(groupIndex).SymRadiusTrend
+                                          symbol.Radius = plot.Legend.GroupLabels(groupIndex).SymRadiusTrend
                                           symbol.PcntSize = 100
                                           ' Because the symbol was fetched afresh at the top of
                                           ' the loop, pass 3 must repeat the shape override from
@@ -902,9 +902,9 @@ Namespace Reporting
                                           lineLength = .LineLength
                                           symbolLength = SpecialFunctions.Add(lineLength, halfSymbolBox)
 
-                                          If (plot.Legend.TLab(labelIndex).ShowVertSpace <> 0) Then
+                                          If (plot.Legend.TextLabels(labelIndex).ShowVertSpace <> 0) Then
                                              If groupIndex = lastGroup Then 'vertspace only once
-                                                plot.Legend.Entry(plot.Legend.EntryId).VerticalSpace = plot.Legend.TLab(labelIndex).VerticalSpace
+                                                plot.Legend.Entry(plot.Legend.EntryId).VerticalSpace = plot.Legend.TextLabels(labelIndex).VerticalSpace
                                              End If
                                           End If
 
@@ -920,9 +920,9 @@ Namespace Reporting
                                              ' box, so the column is wider than the line drawn in
                                              ' pass 3.
                                              .WidthSymbol = symbolLength
-                                             If (plot.Legend.TLab(labelIndex).ShowVertSpace <> 0) Then
+                                             If (plot.Legend.TextLabels(labelIndex).ShowVertSpace <> 0) Then
                                                 If groupIndex = lastGroup Then 'vertspace only once
-                                                   .VerticalSpace = plot.Legend.TLab(labelIndex).VerticalSpace
+                                                   .VerticalSpace = plot.Legend.TextLabels(labelIndex).VerticalSpace
                                                 End If
                                              End If
                                           End With
@@ -946,7 +946,7 @@ Namespace Reporting
                                                            plot.Legend.Entry(plot.Legend.EntryId).Vert)
 
                                           'do we have title ?
-                                          If (plot.Legend.TLab(labelIndex).CustomTitle = 1) AndAlso (groupIndex = firstGroup) Then
+                                          If (plot.Legend.TextLabels(labelIndex).CustomTitle = 1) AndAlso (groupIndex = firstGroup) Then
                                              titleBoxWidth = plot.Legend.Entry(plot.Legend.EntryId).WidthEntry
                                              'use the combined width for the title
                                              'x
@@ -1038,10 +1038,10 @@ Namespace Reporting
                                     'add vertical space between lines if necessary
                                     '-------------------------------------
                                     If (plot.Legend.Orientation = 0) AndAlso _
-                                       ((plot.Legend.TLab(labelIndex).ShowVertSpace <> 0) And (groupIndex = lastGroup)) Then
+                                       ((plot.Legend.TextLabels(labelIndex).ShowVertSpace <> 0) And (groupIndex = lastGroup)) Then
                                        ' Vertical space is added once per label, after its last
                                        ' shown group, and only in vertical orientation.
-                                       plot.Legend.VertPosition += plot.Legend.TLab(labelIndex).VerticalSpace
+                                       plot.Legend.VertPosition += plot.Legend.TextLabels(labelIndex).VerticalSpace
                                     End If
                                     'adjust legend max box height within the entry for column splitting
                                     '--------------------------------------

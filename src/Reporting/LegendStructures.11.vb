@@ -72,9 +72,9 @@ Partial Module LegendStructures
                 For i = 0 To NumGLab
                     GroupOrder(i) = i
                     With GroupLabels(i)
-                        .LabelText.InitPlainText8(1, "Text" & i.ToString)
+                        .TxT.InitPlainText8(1, "Text" & i.ToString)
                         .Title.InitPlainText8(1)
-                        .LabelText.ApplyLayoutPreset(2)
+                        .TxT.ApplyLayoutPreset(2)
                         .Title.ApplyLayoutPreset(2)
                         .SymbolSize = 100
                         .Show = 1
@@ -100,9 +100,9 @@ Partial Module LegendStructures
                 ReDim TextLabels(NumTLab)
                 For i = 0 To NumTLab
                     With TextLabels(i)
-                        .LabelText.InitPlainText8(1, "Text" & i.ToString)
+                        .TxT.InitPlainText8(1, "Text" & i.ToString)
                         .Title.InitPlainText8(1)
-                        .LabelText.ApplyLayoutPreset(2)
+                        .TxT.ApplyLayoutPreset(2)
                         .Title.ApplyLayoutPreset(2)
                         .Width = 1
                         .Show = 1
@@ -128,9 +128,9 @@ Partial Module LegendStructures
                 ReDim ValueLabels2(NumVLab)
                 For i = 0 To NumVLab
                     With ValueLabels2(i)
-                        .LabelText.InitPlainText8(1, "Text" & i.ToString)
+                        .TxT.InitPlainText8(1, "Text" & i.ToString)
                         .Title.InitPlainText8(1, "Title")
-                        .LabelText.ApplyLayoutPreset(2)
+                        .TxT.ApplyLayoutPreset(2)
                         .Title.ApplyLayoutPreset(2)
                         .Width = 1
                         .Show = 1
@@ -152,9 +152,9 @@ Partial Module LegendStructures
                 ReDim SymbolLabels(NumSLab)
                 For i = 0 To NumSLab
                     With SymbolLabels(i)
-                        .LabelText.InitPlainText8(1, "Text" & i.ToString)
+                        .TxT.InitPlainText8(1, "Text" & i.ToString)
                         .Title.InitPlainText8(1)
-                        .LabelText.ApplyLayoutPreset(2)
+                        .TxT.ApplyLayoutPreset(2)
                         .Title.ApplyLayoutPreset(2)
                         .Width = 1
                         .Show = 1
@@ -311,7 +311,7 @@ Partial Module LegendStructures
                 ' is interleaved with the entries rather than kept as a separate block.
                 For i = 0 To NumGLab
                     index += 1
-                    GroupLabels(i).LabelText.Parse(s2(index))
+                    GroupLabels(i).TxT.Parse(s2(index))
                     index += 1
                     GroupLabels(i).Title.Parse(s2(index))
                     index += 1
@@ -361,7 +361,7 @@ Partial Module LegendStructures
                 ' shared.
                 For i = 0 To NumTLab
                     index += 1
-                    TextLabels(i).LabelText.Parse(s2(index))
+                    TextLabels(i).TxT.Parse(s2(index))
                     index += 1
                     TextLabels(i).Title.Parse(s2(index))
                     index += 1
@@ -411,7 +411,7 @@ Partial Module LegendStructures
                 ' RefLineLabel from the record.
                 For i = 0 To NumVLab
                     index += 1
-                    ValueLabels2(i).LabelText.Parse(s2(index))
+                    ValueLabels2(i).TxT.Parse(s2(index))
                     index += 1
                     ValueLabels2(i).Title.Parse(s2(index))
                     index += 1
@@ -452,7 +452,7 @@ Partial Module LegendStructures
                 ' Each symbol entry takes 11 fields.
                 For i = 0 To NumSLab
                     index += 1
-                    SymbolLabels(i).LabelText.Parse(s2(index))
+                    SymbolLabels(i).TxT.Parse(s2(index))
                     index += 1
                     SymbolLabels(i).Title.Parse(s2(index))
                     index += 1

@@ -275,17 +275,17 @@ Partial Module LegendStructures
 
 			' Each index from 1 to 11 gets its own string, so changing NumTLab means changing this
 			' list too.
-			Legend.TextLabels(1).LabelText.Text = StringTable.ReadString(567382)
-			Legend.TextLabels(2).LabelText.Text = StringTable.ReadString(567397)
-			Legend.TextLabels(3).LabelText.Text = StringTable.ReadString(567408)
-			Legend.TextLabels(4).LabelText.Text = StringTable.ReadString(567417)
-			Legend.TextLabels(5).LabelText.Text = StringTable.ReadString(567426)
-			Legend.TextLabels(6).LabelText.Text = StringTable.ReadString(58450)
-			Legend.TextLabels(7).LabelText.Text = StringTable.ReadString(567435)
-			Legend.TextLabels(8).LabelText.Text = StringTable.ReadString(10785)
-			Legend.TextLabels(9).LabelText.Text = StringTable.ReadString(108328)
-			Legend.TextLabels(10).LabelText.Text = StringTable.ReadString(567452)
-			Legend.TextLabels(11).LabelText.Text = StringTable.ReadString(567463)
+			Legend.TextLabels(1).TxT.Text = StringTable.ReadString(567382)
+			Legend.TextLabels(2).TxT.Text = StringTable.ReadString(567397)
+			Legend.TextLabels(3).TxT.Text = StringTable.ReadString(567408)
+			Legend.TextLabels(4).TxT.Text = StringTable.ReadString(567417)
+			Legend.TextLabels(5).TxT.Text = StringTable.ReadString(567426)
+			Legend.TextLabels(6).TxT.Text = StringTable.ReadString(58450)
+			Legend.TextLabels(7).TxT.Text = StringTable.ReadString(567435)
+			Legend.TextLabels(8).TxT.Text = StringTable.ReadString(10785)
+			Legend.TextLabels(9).TxT.Text = StringTable.ReadString(108328)
+			Legend.TextLabels(10).TxT.Text = StringTable.ReadString(567452)
+			Legend.TextLabels(11).TxT.Text = StringTable.ReadString(567463)
 
 			NumLines = 1
 			' Line gets indices 0 and 1, but the loop starts at 1, so only Line(1) is configured

@@ -201,9 +201,9 @@ Partial Module LegendStructures
             ' these indexes are out of range. Subtype 11 also turns off RegLine and CLIndFill
             ' further down.
             If subType = 11 Then
-                Legend.GroupLabels(1).LabelText.Text = StringTable.ReadString(567550)
-                Legend.GroupLabels(2).LabelText.Text = StringTable.ReadString(567567)
-                Legend.GroupLabels(3).LabelText.Text = StringTable.ReadString(567592)
+                Legend.GroupLabels(1).TxT.Text = StringTable.ReadString(567550)
+                Legend.GroupLabels(2).TxT.Text = StringTable.ReadString(567567)
+                Legend.GroupLabels(3).TxT.Text = StringTable.ReadString(567592)
             End If
 
             Legend.GLabUseActualSymSize = 1
@@ -242,14 +242,14 @@ Partial Module LegendStructures
 
             ' Only text labels 1 to 8 get text here. Labels 0 and 9 to 17 keep whatever
             ' ConfigureLegendGroup gave them, since NumTLab = 17 gives 18 slots.
-            Legend.TextLabels(1).LabelText.Text = StringTable.ReadString(122350)
-            Legend.TextLabels(2).LabelText.Text = StringTable.ReadString(14010)
-            Legend.TextLabels(3).LabelText.Text = StringTable.ReadString(567495)
-            Legend.TextLabels(4).LabelText.Text = StringTable.ReadString(11812)
-            Legend.TextLabels(5).LabelText.Text = StringTable.ReadString(10785)
-            Legend.TextLabels(6).LabelText.Text = StringTable.ReadString(108328)
-            Legend.TextLabels(7).LabelText.Text = StringTable.ReadString(567452)
-            Legend.TextLabels(8).LabelText.Text = StringTable.ReadString(567463)
+            Legend.TextLabels(1).TxT.Text = StringTable.ReadString(122350)
+            Legend.TextLabels(2).TxT.Text = StringTable.ReadString(14010)
+            Legend.TextLabels(3).TxT.Text = StringTable.ReadString(567495)
+            Legend.TextLabels(4).TxT.Text = StringTable.ReadString(11812)
+            Legend.TextLabels(5).TxT.Text = StringTable.ReadString(10785)
+            Legend.TextLabels(6).TxT.Text = StringTable.ReadString(108328)
+            Legend.TextLabels(7).TxT.Text = StringTable.ReadString(567452)
+            Legend.TextLabels(8).TxT.Text = StringTable.ReadString(567463)
 
             NumLines = 1
             ' With NumLines = 1 the array has slots 0 and 1, and the loop configures only Line(1).

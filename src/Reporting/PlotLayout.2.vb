@@ -21,9 +21,9 @@ Partial Module PlotLayout
         If BA.CombineGroups Then
             ' With CombineGroups, all statistics and fits run over the single group 1. NumGroups
             ' still counts the groups for the legend.
-            BAIn.SPL.NumGroupsCalc = 1
+            BAIn.SpInParms.NumGroupsCalc = 1
         Else
-            BAIn.SPL.NumGroupsCalc = BAIn.SPL.NumGroups
+            BAIn.SpInParms.NumGroupsCalc = BAIn.SpInParms.NumGroups
         End If
 
         ' Local variables
@@ -86,13 +86,13 @@ Partial Module PlotLayout
 
         ' Determine coding variables
         ' --------------------------
-        For j = 1 To BAIn.SPL.NumRows
+        For j = 1 To BAIn.SpInParms.NumRows
             ' Every row's GroupActual is reset to its Group before the points are loaded.
             BAIn.XYData(j).GroupActual = BAIn.XYData(j).Group
         Next
 
         BA.CurveFitFlag = 2
-        BAIn.SPL.CurveFitFlag = 2          ' to prevent Meta from drawing a second parallel line
+        BAIn.SpInParms.CurveFitFlag = 2          ' to prevent Meta from drawing a second parallel line
 
         ' Initialize Metafile
         BA.Meta.InitializeAxes(BA.PD.Orientation)
@@ -102,13 +102,13 @@ Partial Module PlotLayout
         ' ---------------------------------------------------------
         BA.PD.AllocateArrays()
 
-        BA.PlotSubType = CType(BAIn.SPL.PlotSubType, Enums._PlotSubType)
+        BA.PlotSubType = CType(BAIn.SpInParms.PlotSubType, Enums._PlotSubType)
 
-        BAIn.SPL.ShowAlpha = 1
+        BAIn.SpInParms.ShowAlpha = 1
 
         ' set up alpha flag
         ' -----------------
-        Select Case BAIn.SPL.ShowAlpha
+        Select Case BAIn.SpInParms.ShowAlpha
             Case 0
                 BA.AlphaFlag = 1
                 BA.NoIntFlag = 1
@@ -117,30 +117,30 @@ Partial Module PlotLayout
                 BA.NoIntFlag = 0
         End Select
 
-        If BAIn.SPL.Agr.DataFlag = 0 Then
-            BAIn.SPL.Agr.DiffMean = 1.0#
-            BAIn.SPL.Agr.DiffSD = 20.0#
-            BAIn.SPL.Agr.DiffMeanLCL = BAIn.SPL.Agr.DiffMean - 5.0#
-            BAIn.SPL.Agr.DiffMeanUCL = BAIn.SPL.Agr.DiffMean + 5.0#
-            BAIn.SPL.Agr.LmtMultiplier = 2.0#
+        If BAIn.SpInParms.Agr.DataFlag = 0 Then
+            BAIn.SpInParms.Agr.DiffMean = 1.0#
+            BAIn.SpInParms.Agr.DiffSD = 20.0#
+            BAIn.SpInParms.Agr.DiffMeanLCL = BAIn.SpInParms.Agr.DiffMean - 5.0#
+            BAIn.SpInParms.Agr.DiffMeanUCL = BAIn.SpInParms.Agr.DiffMean + 5.0#
+            BAIn.SpInParms.Agr.LmtMultiplier = 2.0#
             ' With DataFlag 0 the agreement values are fixed: mean 1, SD 20 and multiplier 2. That
             ' gives limits of 1 - 40 = -39 and 1 + 40 = 41, and every confidence interval spans 5
             ' on either side of its line.
-            BAIn.SPL.Agr.LowLimit = BAIn.SPL.Agr.DiffMean - BAIn.SPL.Agr.LmtMultiplier * BAIn.SPL.Agr.DiffSD
-            BAIn.SPL.Agr.LowLimitLCL = BAIn.SPL.Agr.LowLimit - 5.0#
-            BAIn.SPL.Agr.LowLimitUCL = BAIn.SPL.Agr.LowLimit + 5.0#
-            BAIn.SPL.Agr.UpLimit = BAIn.SPL.Agr.DiffMean + BAIn.SPL.Agr.LmtMultiplier * BAIn.SPL.Agr.DiffSD
-            BAIn.SPL.Agr.UpLimitLCL = BAIn.SPL.Agr.UpLimit - 5.0#
-            BAIn.SPL.Agr.UpLimitUCL = BAIn.SPL.Agr.UpLimit + 5.0#
+            BAIn.SpInParms.Agr.LowLimit = BAIn.SpInParms.Agr.DiffMean - BAIn.SpInParms.Agr.LmtMultiplier * BAIn.SpInParms.Agr.DiffSD
+            BAIn.SpInParms.Agr.LowLimitLCL = BAIn.SpInParms.Agr.LowLimit - 5.0#
+            BAIn.SpInParms.Agr.LowLimitUCL = BAIn.SpInParms.Agr.LowLimit + 5.0#
+            BAIn.SpInParms.Agr.UpLimit = BAIn.SpInParms.Agr.DiffMean + BAIn.SpInParms.Agr.LmtMultiplier * BAIn.SpInParms.Agr.DiffSD
+            BAIn.SpInParms.Agr.UpLimitLCL = BAIn.SpInParms.Agr.UpLimit - 5.0#
+            BAIn.SpInParms.Agr.UpLimitUCL = BAIn.SpInParms.Agr.UpLimit + 5.0#
         End If
 
         ' set up alpha's for fill colors - set just in case not set in overlay options
-        BA.Alpha_In = BAIn.SPL.Alpha
-        BA.NoInt_In = BAIn.SPL.NoInt
+        BA.Alpha_In = BAIn.SpInParms.Alpha
+        BA.NoInt_In = BAIn.SpInParms.NoInt
 
         ' set up path for metafile
-        If PathHelper.IsEmptyName(BAIn.SPL.MetaFileName) <> 0 Then PathHelper.StripPathFromFileName(BAIn.SPL.MetaFileName)
-        BA.MFName = BAIn.SPL.MetaFileName
+        If PathHelper.IsEmptyName(BAIn.SpInParms.MetaFileName) <> 0 Then PathHelper.StripPathFromFileName(BAIn.SpInParms.MetaFileName)
+        BA.MFName = BAIn.SpInParms.MetaFileName
 
         HasSubjects = False
         ' If CreateMetafile returns Nothing, the call ends before any drawing. Every early Exit
@@ -152,7 +152,7 @@ Partial Module PlotLayout
                 g1.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.AntiAlias
                 g1.TextRenderingHint = GlobalSettings.ResultPrecision
 
-                AxisHelper.InitAxes(BA.Axis, BAIn.SPL.Labels)
+                AxisHelper.InitAxes(BA.Axis, BAIn.SpInParms.Labels)
 
                 ' Set plot area
                 ' -------------
@@ -163,8 +163,8 @@ Partial Module PlotLayout
                 AxisScaling.LoadAxisParams(0, BA.Axis(0))
                 AxisScaling.LoadAxisParams(1, BA.Axis(1))
 
-                BA.PD.NumGroups = BAIn.SPL.NumGroups
-                BA.PD.NumGroupsCalc = BAIn.SPL.NumGroupsCalc
+                BA.PD.NumGroups = BAIn.SpInParms.NumGroups
+                BA.PD.NumGroupsCalc = BAIn.SpInParms.NumGroupsCalc
 
                 ' Legend symbols cover at most DefaultStartIndex groups. When more groups exist,
                 ' the last shown group's text gets an extra suffix from the string table.
@@ -184,11 +184,11 @@ Partial Module PlotLayout
 
                 StoreRob = doRobust
                 If StoreRob Then
-                    ReDim RobX(BAIn.SPL.NumRows)
-                    ReDim RobRow(BAIn.SPL.NumRows)
-                    ReDim RobF(BAIn.SPL.NumRows)
-                    ReDim RobW(BAIn.SPL.NumRows)
-                    ReDim RobGroup(BAIn.SPL.NumRows)
+                    ReDim RobX(BAIn.SpInParms.NumRows)
+                    ReDim RobRow(BAIn.SpInParms.NumRows)
+                    ReDim RobF(BAIn.SpInParms.NumRows)
+                    ReDim RobW(BAIn.SpInParms.NumRows)
+                    ReDim RobGroup(BAIn.SpInParms.NumRows)
                 End If
 
                 ' Any robust fit also needs the regression sums, so doRegression starts from
@@ -204,13 +204,13 @@ Partial Module PlotLayout
                 If BA.ProbEllipse.Active Or BA.ProbEllipseFill.Active Then doRegression = True
                 ' Outside GraphicsInitType 1, flagged text in the axes, labels or legend also
                 ' turns on the regression work.
-                If Not doRegression And BAIn.SPL.GraphicsInitType <> 1 Then
+                If Not doRegression And BAIn.SpInParms.GraphicsInitType <> 1 Then
                     If PlotFormFactory.HasFlaggedText(BA.Axis, BA.Labs, BA.Legend) Then doRegression = True
                 End If
 
                 ' Assign group names to the symbols used in the legend
                 For k = 1 To NGroup
-                    BA.Symbols.Group(k).Text = BAIn.SPL.GroupName(k)
+                    BA.Symbols.Group(k).Text = BAIn.SpInParms.GroupName(k)
                     If BA.PD.NumGroups > GlobalSettings.DefaultStartIndex AndAlso k = GlobalSettings.DefaultStartIndex Then
                         BA.Symbols.Group(k).Text += StringTable.ReadString(393449)
                     End If
@@ -324,16 +324,16 @@ Partial Module PlotLayout
                                 .LineCount = 0
                                 ' Raw point arrays are sized for the worst case of every row
                                 ' landing in one group.
-                                ReDim .SpanStarts(BAIn.SPL.NumRows)
-                                ReDim .LineStarts(BAIn.SPL.NumRows)
-                                ReDim .LineEnds(BAIn.SPL.NumRows)
-                                ReDim .LineBaselines(BAIn.SPL.NumRows)
-                                ReDim .GlyphAdvances(BAIn.SPL.NumRows)
-                                If HasSubjects Then ReDim .LineEnds(BAIn.SPL.NumRows)
-                                If BAIn.SPL.RadiusVar > 0 Then ReDim .SpanWidths(BAIn.SPL.NumRows)
-                                ReDim .LineTexts(BAIn.SPL.NumRows)
-                                ReDim .LineHeights(BAIn.SPL.NumRows)
-                                ReDim .LineWidths(BAIn.SPL.NumRows)
+                                ReDim .SpanStarts(BAIn.SpInParms.NumRows)
+                                ReDim .LineStarts(BAIn.SpInParms.NumRows)
+                                ReDim .LineEnds(BAIn.SpInParms.NumRows)
+                                ReDim .LineBaselines(BAIn.SpInParms.NumRows)
+                                ReDim .GlyphAdvances(BAIn.SpInParms.NumRows)
+                                If HasSubjects Then ReDim .LineEnds(BAIn.SpInParms.NumRows)
+                                If BAIn.SpInParms.RadiusVar > 0 Then ReDim .SpanWidths(BAIn.SpInParms.NumRows)
+                                ReDim .LineTexts(BAIn.SpInParms.NumRows)
+                                ReDim .LineHeights(BAIn.SpInParms.NumRows)
+                                ReDim .LineWidths(BAIn.SpInParms.NumRows)
                                 .GlyphCount = 0
                                 .SpanCount = 0
                             End With
@@ -346,7 +346,7 @@ Partial Module PlotLayout
                 NN = 0
                 SumF = 0.0#
                 SumFW = 0.0#
-                ReDim PA(BAIn.SPL.NumRows)
+                ReDim PA(BAIn.SpInParms.NumRows)
 
                 ' Axes 2 and 3 carry X, and axes 0 and 1 carry Y. The scale types come from axes 2
                 ' and 0.
@@ -365,14 +365,14 @@ Partial Module PlotLayout
                 BA.PD.ZMax = -1.0E+308
 
                 SubjN = 0
-                ReDim SubjList(BAIn.SPL.NumRows)
-                ReDim SubjXSum(BAIn.SPL.NumRows)
+                ReDim SubjList(BAIn.SpInParms.NumRows)
+                ReDim SubjXSum(BAIn.SpInParms.NumRows)
 
-                For k = 1 To BAIn.SPL.NumRows
+                For k = 1 To BAIn.SpInParms.NumRows
                     SubjXSum(k) = 0
                 Next k
 
-                For L1 = 1 To BAIn.SPL.NumRows
+                For L1 = 1 To BAIn.SpInParms.NumRows
                     With BAIn.XYData(L1)
                         ' An unreadable X or Y clears XOk or YOk, and the row is skipped below.
                         PlotRenderer3.TryReadValue(.X, XScaleType, XVal, XOk)
@@ -386,7 +386,7 @@ Partial Module PlotLayout
                         Freq = Int(.F)
                         If Freq < 0.0# Then Freq = 0.0#
                         W = Freq * Wgt
-                        If BAIn.SPL.RadiusVar > 0 Then
+                        If BAIn.SpInParms.RadiusVar > 0 Then
                             ZVal = CDbl(.Z)
                         Else
                             ' -1.7E+308 marks a row with no Z. The Z range skips it, and its
@@ -485,7 +485,7 @@ Partial Module PlotLayout
                                         ' takes them as its range.
                                         If .LineBaselines(.LineCount) > GroupXMax(gNo) Then GroupXMax(gNo) = .LineBaselines(.LineCount)
                                         If .LineBaselines(.LineCount) < GroupXMin(gNo) Then GroupXMin(gNo) = .LineBaselines(.LineCount)
-                                        If BAIn.SPL.RadiusVar > 0 Then
+                                        If BAIn.SpInParms.RadiusVar > 0 Then
                                             .SpanWidths(.LineCount) = ZVal
                                             If ZVal <> -1.7E+308 Then
                                                 If ZVal > BA.PD.ZMax Then BA.PD.ZMax = ZVal
@@ -694,19 +694,19 @@ Partial Module PlotLayout
                     ' slope: fitted y = PageWidth + PageHeight * x. The label fields are shared,
                     ' so with several groups they end up holding the last group's values.
                     PlotRenderer3.UpdateStatistics(GR(k))
-                    If BAIn.SPL.GraphicsInitType <> 1 Then
-                        BAIn.SPL.Labels.LabelR = ListSamples.FormatNumberValue(GR(k).TabStopWidth, StringTable.ReadString(561684))
-                        BAIn.SPL.Labels.LabelA = ListSamples.FormatNumberValue(GR(k).PageWidth, StringTable.ReadString(181898))
-                        BAIn.SPL.Labels.LabelB = ListSamples.FormatNumberValue(GR(k).PageHeight, StringTable.ReadString(181898))
+                    If BAIn.SpInParms.GraphicsInitType <> 1 Then
+                        BAIn.SpInParms.Labels.LabelR = ListSamples.FormatNumberValue(GR(k).TabStopWidth, StringTable.ReadString(561684))
+                        BAIn.SpInParms.Labels.LabelA = ListSamples.FormatNumberValue(GR(k).PageWidth, StringTable.ReadString(181898))
+                        BAIn.SpInParms.Labels.LabelB = ListSamples.FormatNumberValue(GR(k).PageHeight, StringTable.ReadString(181898))
                         ' The model text is built from LabelY, a separator, the intercept, a sign
                         ' text chosen by the slope's sign, the slope's absolute value, another
                         ' separator and LabelX. A slope of -0.3 is written as 0.3 after the
                         ' negative-case text.
-                        BAIn.SPL.Labels.Model = BAIn.SPL.Labels.LabelY & StringTable.ReadString(566560) & BAIn.SPL.Labels.LabelA &
+                        BAIn.SpInParms.Labels.Model = BAIn.SpInParms.Labels.LabelY & StringTable.ReadString(566560) & BAIn.SpInParms.Labels.LabelA &
                             If(GR(k).PageHeight < 0.0#, StringTable.ReadString(1753), StringTable.ReadString(293499)) &
                             ListSamples.FormatNumberValue(Math.Abs(GR(k).PageHeight), StringTable.ReadString(181898)) &
-                            StringTable.ReadString(195739) & BAIn.SPL.Labels.LabelX
-                        BAIn.SPL.Labels.LabelM = BAIn.SPL.Labels.Model
+                            StringTable.ReadString(195739) & BAIn.SpInParms.Labels.LabelX
+                        BAIn.SpInParms.Labels.LabelM = BAIn.SpInParms.Labels.Model
                     End If
                 Next k
 
@@ -768,23 +768,23 @@ Partial Module PlotLayout
                 ' The agreement lines widen the vertical range only when more than one row was
                 ' kept. Each value counts only when its line or fill is active.
                 If NN > 1 Then
-                    PlotFormFactory.AccumulateValueRange(BA.DiffLine.Active, BAIn.SPL.Agr.DiffMean, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.DiffCILine.Active, BAIn.SPL.Agr.DiffMeanLCL, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.DiffCIFill.Active, BAIn.SPL.Agr.DiffMeanLCL, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.DiffCILine.Active, BAIn.SPL.Agr.DiffMeanUCL, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.DiffCIFill.Active, BAIn.SPL.Agr.DiffMeanUCL, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.LowerLine.Active, BAIn.SPL.Agr.LowLimit, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.LimitsFill.Active, BAIn.SPL.Agr.LowLimit, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.LowerCILine.Active, BAIn.SPL.Agr.LowLimitLCL, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.LowerCIFill.Active, BAIn.SPL.Agr.LowLimitLCL, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.LowerCILine.Active, BAIn.SPL.Agr.LowLimitUCL, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.LowerCIFill.Active, BAIn.SPL.Agr.LowLimitUCL, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.UpperLine.Active, BAIn.SPL.Agr.UpLimit, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.LimitsFill.Active, BAIn.SPL.Agr.UpLimit, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.UpperCILine.Active, BAIn.SPL.Agr.UpLimitLCL, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.UpperCIFill.Active, BAIn.SPL.Agr.UpLimitLCL, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.UpperCILine.Active, BAIn.SPL.Agr.UpLimitUCL, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.UpperCIFill.Active, BAIn.SPL.Agr.UpLimitUCL, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.DiffLine.Active, BAIn.SpInParms.Agr.DiffMean, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.DiffCILine.Active, BAIn.SpInParms.Agr.DiffMeanLCL, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.DiffCIFill.Active, BAIn.SpInParms.Agr.DiffMeanLCL, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.DiffCILine.Active, BAIn.SpInParms.Agr.DiffMeanUCL, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.DiffCIFill.Active, BAIn.SpInParms.Agr.DiffMeanUCL, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.LowerLine.Active, BAIn.SpInParms.Agr.LowLimit, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.LimitsFill.Active, BAIn.SpInParms.Agr.LowLimit, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.LowerCILine.Active, BAIn.SpInParms.Agr.LowLimitLCL, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.LowerCIFill.Active, BAIn.SpInParms.Agr.LowLimitLCL, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.LowerCILine.Active, BAIn.SpInParms.Agr.LowLimitUCL, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.LowerCIFill.Active, BAIn.SpInParms.Agr.LowLimitUCL, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.UpperLine.Active, BAIn.SpInParms.Agr.UpLimit, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.LimitsFill.Active, BAIn.SpInParms.Agr.UpLimit, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.UpperCILine.Active, BAIn.SpInParms.Agr.UpLimitLCL, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.UpperCIFill.Active, BAIn.SpInParms.Agr.UpLimitLCL, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.UpperCILine.Active, BAIn.SpInParms.Agr.UpLimitUCL, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.UpperCIFill.Active, BAIn.SpInParms.Agr.UpLimitUCL, YMin, YMax)
                 End If
 
                 ' Set up the horizontal axes
@@ -887,7 +887,7 @@ Partial Module PlotLayout
                     ' calcs give dX = 1. The dX > 0 test skips every curve when the axis span is
                     ' zero or inverted.
                     dX = (BA.Axis(2).Ref.Maximum - BA.Axis(2).Ref.Minimum) / (BA.CLInd.NumCalcs - 1)
-                    If dX > 0.0# AndAlso BAIn.SPL.CurveFitFlag = 2 Then
+                    If dX > 0.0# AndAlso BAIn.SpInParms.CurveFitFlag = 2 Then
                         For k = 1 To BA.PD.NumGroupsCalc
                             If BA.CLIndFill.Active Or BA.CLInd.Active Then
                                 ' confidence limits
@@ -990,23 +990,23 @@ Partial Module PlotLayout
 
                 ' Templates are filled after the statistics step has written the model and
                 ' coefficient labels into BAIn.SPL.Labels.
-                PlotRenderer3.FillTemplateText(BA.Axis(2).Label, BAIn.SPL)
-                PlotRenderer3.FillTemplateText(BA.Axis(3).Label, BAIn.SPL)
-                PlotRenderer3.FillTemplateText(BA.Axis(0).Label, BAIn.SPL)
-                PlotRenderer3.FillTemplateText(BA.Axis(1).Label, BAIn.SPL)
-                PlotRenderer3.FillTemplateText(BA.Labs.Title1(2), BAIn.SPL)
-                PlotRenderer3.FillTemplateText(BA.Labs.Title2(2), BAIn.SPL)
-                PlotRenderer3.FillTemplateText(BA.Labs.Title1(3), BAIn.SPL)
-                PlotRenderer3.FillTemplateText(BA.Labs.Title2(3), BAIn.SPL)
-                PlotRenderer3.FillTemplateText(BA.Labs.Title1(0), BAIn.SPL)
-                PlotRenderer3.FillTemplateText(BA.Labs.Title2(0), BAIn.SPL)
-                PlotRenderer3.FillTemplateText(BA.Labs.Title1(1), BAIn.SPL)
-                PlotRenderer3.FillTemplateText(BA.Labs.Title2(1), BAIn.SPL)
+                PlotRenderer3.FillTemplateText(BA.Axis(2).Label, BAIn.SpInParms)
+                PlotRenderer3.FillTemplateText(BA.Axis(3).Label, BAIn.SpInParms)
+                PlotRenderer3.FillTemplateText(BA.Axis(0).Label, BAIn.SpInParms)
+                PlotRenderer3.FillTemplateText(BA.Axis(1).Label, BAIn.SpInParms)
+                PlotRenderer3.FillTemplateText(BA.Labs.Title1(2), BAIn.SpInParms)
+                PlotRenderer3.FillTemplateText(BA.Labs.Title2(2), BAIn.SpInParms)
+                PlotRenderer3.FillTemplateText(BA.Labs.Title1(3), BAIn.SpInParms)
+                PlotRenderer3.FillTemplateText(BA.Labs.Title2(3), BAIn.SpInParms)
+                PlotRenderer3.FillTemplateText(BA.Labs.Title1(0), BAIn.SpInParms)
+                PlotRenderer3.FillTemplateText(BA.Labs.Title2(0), BAIn.SpInParms)
+                PlotRenderer3.FillTemplateText(BA.Labs.Title1(1), BAIn.SpInParms)
+                PlotRenderer3.FillTemplateText(BA.Labs.Title2(1), BAIn.SpInParms)
                 For k = 1 To BA.Labs.NumComments
-                    PlotRenderer3.FillTemplateText(BA.Labs.Comments(k), BAIn.SPL)
+                    PlotRenderer3.FillTemplateText(BA.Labs.Comments(k), BAIn.SpInParms)
                 Next k
-                PlotRenderer3.FillTemplateText(BA.Legend.Label, BAIn.SPL)
-                PlotRenderer3.FillTemplateText(BA.Legend.Label2, BAIn.SPL)
+                PlotRenderer3.FillTemplateText(BA.Legend.Label, BAIn.SpInParms)
+                PlotRenderer3.FillTemplateText(BA.Legend.Label2, BAIn.SpInParms)
                 If Worker.CancellationPending Then Exit Sub
 
                 ' set and draw axes scaling
@@ -1051,10 +1051,10 @@ Partial Module PlotLayout
                 If BA.DiffCILine.Active And BA.Legend.TextLabels(21).Show Then showLines = True
                 If BA.LowerCILine.Active And BA.Legend.TextLabels(22).Show Then showLines = True
                 If BA.UpperCILine.Active And BA.Legend.TextLabels(23).Show Then showLines = True
-                If BAIn.SPL.GraphicsInitType <> 1 Then
+                If BAIn.SpInParms.GraphicsInitType <> 1 Then
                     ' Legend texts 19 and 20 have a string-table placeholder replaced by MinLabel.
-                    ListSamples.ReplaceIfContains(BA.Legend.TextLabels(19).TxT.Text, StringTable.ReadString(942385), BAIn.SPL.Labels.MinLabel)
-                    ListSamples.ReplaceIfContains(BA.Legend.TextLabels(20).TxT.Text, StringTable.ReadString(942385), BAIn.SPL.Labels.MinLabel)
+                    ListSamples.ReplaceIfContains(BA.Legend.TextLabels(19).TxT.Text, StringTable.ReadString(942385), BAIn.SpInParms.Labels.MinLabel)
+                    ListSamples.ReplaceIfContains(BA.Legend.TextLabels(20).TxT.Text, StringTable.ReadString(942385), BAIn.SpInParms.Labels.MinLabel)
                 End If
 
                 ' set combine groups
@@ -1096,7 +1096,7 @@ Partial Module PlotLayout
                 If ExtNum > 0 Then showLines = True
 
                 ' Plot group symbol and lines in the legend
-                If BAIn.SPL.IndPlots = 0 Then
+                If BAIn.SpInParms.IndPlots = 0 Then
                     For k = 1 To NGroup
                         BA.Legend.GroupLabels(k).ShowGroup = True
                     Next k
@@ -1305,7 +1305,7 @@ Partial Module PlotLayout
                         Case 37     ' add data
                             ' Add symbols to plot
                             ' -------------------
-                            If BAIn.SPL.RadiusVar > 0 Then
+                            If BAIn.SpInParms.RadiusVar > 0 Then
                                 If BA.PD.ZMax - BA.PD.ZMin = 0.0# Then
                                     BA.PD.ZMax = 0.0#
                                     BA.PD.ZMin = 100.0#
@@ -1341,7 +1341,7 @@ Partial Module PlotLayout
                                                 Xp = ChartRenderer2.LinearValue(.LineBaselines(r1), .LineBaselines(r1), BA.Axis(2).Intercept, BA.Axis(2).Slope)
                                                 Yp = ChartRenderer2.LinearValue(.GlyphAdvances(r1), .GlyphAdvances(r1), BA.Axis(0).Intercept, BA.Axis(0).Slope)
 
-                                                If BAIn.SPL.RadiusVar > 0 Then
+                                                If BAIn.SpInParms.RadiusVar > 0 Then
                                                     If .SpanWidths(r1) <> -1.7E+308 Then
                                                         ' A row without a Z value draws at 100 percent.
                                                         SymSize = CInt(.SpanWidths(r1) * SlHO + IntHO)
@@ -1458,45 +1458,45 @@ Partial Module PlotLayout
                         Case 49     ' Mean difference
                             If BA.DiffLine.Active Then
                                 For j = 1 To 1
-                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SPL.Agr.DiffMean, BA.DiffLine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
+                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SpInParms.Agr.DiffMean, BA.DiffLine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
                                 Next j
                             End If
 
                         Case 50     ' lower limit difference
                             If BA.LowerLine.Active Then
                                 For j = 1 To 1
-                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SPL.Agr.LowLimit, BA.LowerLine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
+                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SpInParms.Agr.LowLimit, BA.LowerLine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
                                 Next j
                             End If
 
                         Case 51     ' upper limit difference
                             If BA.UpperLine.Active Then
                                 For j = 1 To 1
-                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SPL.Agr.UpLimit, BA.UpperLine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
+                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SpInParms.Agr.UpLimit, BA.UpperLine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
                                 Next j
                             End If
 
                         Case 52     ' mean diff confidence intervals
                             If BA.DiffCILine.Active Then
                                 For j = 1 To 1
-                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SPL.Agr.DiffMeanLCL, BA.DiffCILine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
-                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SPL.Agr.DiffMeanUCL, BA.DiffCILine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
+                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SpInParms.Agr.DiffMeanLCL, BA.DiffCILine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
+                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SpInParms.Agr.DiffMeanUCL, BA.DiffCILine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
                                 Next j
                             End If
 
                         Case 53     ' lower limit CI
                             If BA.LowerCILine.Active Then
                                 For j = 1 To 1
-                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SPL.Agr.LowLimitLCL, BA.LowerCILine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
-                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SPL.Agr.LowLimitUCL, BA.LowerCILine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
+                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SpInParms.Agr.LowLimitLCL, BA.LowerCILine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
+                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SpInParms.Agr.LowLimitUCL, BA.LowerCILine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
                                 Next j
                             End If
 
                         Case 54     ' upper limit CI
                             If BA.UpperCILine.Active Then
                                 For j = 1 To 1
-                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SPL.Agr.UpLimitLCL, BA.UpperCILine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
-                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SPL.Agr.UpLimitUCL, BA.UpperCILine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
+                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SpInParms.Agr.UpLimitLCL, BA.UpperCILine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
+                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SpInParms.Agr.UpLimitUCL, BA.UpperCILine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
                                 Next j
                             End If
 
@@ -1518,10 +1518,10 @@ Partial Module PlotLayout
                                 Px(2) = BA.Axis(3).Ref.DataMaxNice
                                 Px(3) = BA.Axis(3).Ref.DataMaxNice
                                 Px(4) = BA.Axis(3).Ref.DataMinNice
-                                Py(1) = BAIn.SPL.Agr.LowLimit
-                                Py(2) = BAIn.SPL.Agr.LowLimit
-                                Py(3) = BAIn.SPL.Agr.UpLimit
-                                Py(4) = BAIn.SPL.Agr.UpLimit
+                                Py(1) = BAIn.SpInParms.Agr.LowLimit
+                                Py(2) = BAIn.SpInParms.Agr.LowLimit
+                                Py(3) = BAIn.SpInParms.Agr.UpLimit
+                                Py(4) = BAIn.SpInParms.Agr.UpLimit
                                 AxisHelper.DrawPolygonSet(4, Px, Py, AxisHelper.SelectFillFormat(1, BA.LimitsFill, BA.DiffLine.Line, BA.Symbols), BA.Meta, g1)
                                 If Worker.CancellationPending Then Exit Sub
                             End If
@@ -1534,10 +1534,10 @@ Partial Module PlotLayout
                                 Px(2) = BA.Axis(3).Ref.DataMaxNice
                                 Px(3) = BA.Axis(3).Ref.DataMaxNice
                                 Px(4) = BA.Axis(3).Ref.DataMinNice
-                                Py(1) = BAIn.SPL.Agr.DiffMeanLCL
-                                Py(2) = BAIn.SPL.Agr.DiffMeanLCL
-                                Py(3) = BAIn.SPL.Agr.DiffMeanUCL
-                                Py(4) = BAIn.SPL.Agr.DiffMeanUCL
+                                Py(1) = BAIn.SpInParms.Agr.DiffMeanLCL
+                                Py(2) = BAIn.SpInParms.Agr.DiffMeanLCL
+                                Py(3) = BAIn.SpInParms.Agr.DiffMeanUCL
+                                Py(4) = BAIn.SpInParms.Agr.DiffMeanUCL
                                 AxisHelper.DrawPolygonSet(4, Px, Py, AxisHelper.SelectFillFormat(1, BA.DiffCIFill, BA.DiffCILine.Line, BA.Symbols), BA.Meta, g1)
                                 If Worker.CancellationPending Then Exit Sub
                             End If
@@ -1550,10 +1550,10 @@ Partial Module PlotLayout
                                 Px(2) = BA.Axis(3).Ref.DataMaxNice
                                 Px(3) = BA.Axis(3).Ref.DataMaxNice
                                 Px(4) = BA.Axis(3).Ref.DataMinNice
-                                Py(1) = BAIn.SPL.Agr.LowLimitLCL
-                                Py(2) = BAIn.SPL.Agr.LowLimitLCL
-                                Py(3) = BAIn.SPL.Agr.LowLimitUCL
-                                Py(4) = BAIn.SPL.Agr.LowLimitUCL
+                                Py(1) = BAIn.SpInParms.Agr.LowLimitLCL
+                                Py(2) = BAIn.SpInParms.Agr.LowLimitLCL
+                                Py(3) = BAIn.SpInParms.Agr.LowLimitUCL
+                                Py(4) = BAIn.SpInParms.Agr.LowLimitUCL
                                 AxisHelper.DrawPolygonSet(4, Px, Py, AxisHelper.SelectFillFormat(1, BA.LowerCIFill, BA.LowerCILine.Line, BA.Symbols), BA.Meta, g1)
                                 If Worker.CancellationPending Then Exit Sub
                             End If
@@ -1566,10 +1566,10 @@ Partial Module PlotLayout
                                 Px(2) = BA.Axis(3).Ref.DataMaxNice
                                 Px(3) = BA.Axis(3).Ref.DataMaxNice
                                 Px(4) = BA.Axis(3).Ref.DataMinNice
-                                Py(1) = BAIn.SPL.Agr.UpLimitLCL
-                                Py(2) = BAIn.SPL.Agr.UpLimitLCL
-                                Py(3) = BAIn.SPL.Agr.UpLimitUCL
-                                Py(4) = BAIn.SPL.Agr.UpLimitUCL
+                                Py(1) = BAIn.SpInParms.Agr.UpLimitLCL
+                                Py(2) = BAIn.SpInParms.Agr.UpLimitLCL
+                                Py(3) = BAIn.SpInParms.Agr.UpLimitUCL
+                                Py(4) = BAIn.SpInParms.Agr.UpLimitUCL
 
                                 AxisHelper.DrawPolygonSet(4, Px, Py, AxisHelper.SelectFillFormat(1, BA.UpperCIFill, BA.UpperCILine.Line, BA.Symbols), BA.Meta, g1)
                                 If Worker.CancellationPending Then Exit Sub

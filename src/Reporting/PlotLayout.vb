@@ -76,8 +76,8 @@ Partial Module PlotLayout
 		SPL.MetaFileName = Metafn(NumMetaFiles)
 		If SPL.EditInteractive <> 0 And Not GlobalSettings.IsSaved Then
 			PlotForm = My.Forms.BAPlotFrm
-			PlotForm._plotInType.SPL = SPL.Clone()
-			PlotForm._plotInType.SPL.GraphicsInitType = 2
+			PlotForm._plotInType.SpInParms = SPL.Clone()
+			PlotForm._plotInType.SpInParms.GraphicsInitType = 2
 			PlotForm._plotInType.InString = InString
 			PlotForm._plotInType.XYData = XYData.Clone()
 			My.Forms.BAPlotFrm.ShowDialog()
@@ -99,7 +99,7 @@ Partial Module PlotLayout
 
 		'Initialize;
 		BAPlotI = New BAPlotInType()
-		BAPlotI.SPL = SPL.Clone()
+		BAPlotI.SpInParms = SPL.Clone()
 		BAPlotI.XYData = XYData.Clone()
 		BAPlotI.InString = InString
 		BAPlotR = New BAPlotType With {.PlotSubType = SPL.PlotSubType}

@@ -270,23 +270,23 @@ Partial Module LegendStructures
             ' This block must follow the ConfigureLegendGroup loop, or the configuration could
             ' replace these texts. Entry 0 keeps whatever the loop gave it.
             With Legend
-                .TextLabels(1).LabelText.Text = "Line One" ' was  Series1 
-                .TextLabels(2).LabelText.Text = "test" ' was  Series2 
-                .TextLabels(3).LabelText.Text = "Series3"
-                .TextLabels(4).LabelText.Text = "Series3"
-                .TextLabels(5).LabelText.Text = "Series3"
-                .TextLabels(6).LabelText.Text = "Series3"
-                .TextLabels(7).LabelText.Text = "Series3"
-                .TextLabels(8).LabelText.Text = "Series3"
-                .TextLabels(9).LabelText.Text = "Series3"
-                .TextLabels(10).LabelText.Text = "Series3"
-                .TextLabels(11).LabelText.Text = "Series3"
-                .TextLabels(12).LabelText.Text = "Series3"
-                .TextLabels(13).LabelText.Text = "Trace7"
-                .TextLabels(14).LabelText.Text = "Series 15"
-                .TextLabels(15).LabelText.Text = "Series 16"
-                .TextLabels(16).LabelText.Text = "Trace10"
-                .TextLabels(17).LabelText.Text = "Trace11"
+                .TextLabels(1).TxT.Text = "Line One" ' was  Series1 
+                .TextLabels(2).TxT.Text = "test" ' was  Series2 
+                .TextLabels(3).TxT.Text = "Series3"
+                .TextLabels(4).TxT.Text = "Series3"
+                .TextLabels(5).TxT.Text = "Series3"
+                .TextLabels(6).TxT.Text = "Series3"
+                .TextLabels(7).TxT.Text = "Series3"
+                .TextLabels(8).TxT.Text = "Series3"
+                .TextLabels(9).TxT.Text = "Series3"
+                .TextLabels(10).TxT.Text = "Series3"
+                .TextLabels(11).TxT.Text = "Series3"
+                .TextLabels(12).TxT.Text = "Series3"
+                .TextLabels(13).TxT.Text = "Trace7"
+                .TextLabels(14).TxT.Text = "Series 15"
+                .TextLabels(15).TxT.Text = "Series 16"
+                .TextLabels(16).TxT.Text = "Trace10"
+                .TextLabels(17).TxT.Text = "Trace11"
             End With
 
 

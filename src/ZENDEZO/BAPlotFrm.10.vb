@@ -257,8 +257,8 @@ Partial Public NotInheritable Class BAPlotFrm
 
         ' The reset order is: plot type defaults, then variable labels onto the axes, then
         ' min/max, then controls refreshed from _plot.
-        _plot.ApplyPlotType(_plotInType.SPL.PlotSubType, _plotInType.SPL.Agr)
-        AxisHelper.SetVariableInfo(_plot.Axis, _plotInType.SPL.Labels)
+        _plot.ApplyPlotType(_plotInType.SpInParms.PlotSubType, _plotInType.SpInParms.Agr)
+        AxisHelper.SetVariableInfo(_plot.Axis, _plotInType.SpInParms.Labels)
         DefaultMinMax()
         ' _loadingFlag is 1 only while InitializeControls runs.
         _loadingFlag = 1
@@ -283,7 +283,7 @@ Partial Public NotInheritable Class BAPlotFrm
                 Dim line As String = read.ReadToEnd()
 
                 ' This is set before LoadFromString, so the load sees the current input's subtype.
-                _plot.PlotSubType = _plotInType.SPL.PlotSubType
+                _plot.PlotSubType = _plotInType.SpInParms.PlotSubType
                 ' The file text is unpacked before parsing, mirroring PackTextBox on save.
                 _plot.LoadFromString(FormatTextConverter.Unpacking(line))
 

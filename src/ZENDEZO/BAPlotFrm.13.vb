@@ -425,7 +425,7 @@ Partial Public NotInheritable Class BAPlotFrm
 				If Me.WindowState <> FormWindowState.Minimized Then
 					' The image is loaded only for a render that was not cancelled, on an
 					' initialized form that is not minimized.
-					Call ChartHelpers.LoadImageFile(_plotInType.SPL.MetaFileName, GetPictureBox78)
+					Call ChartHelpers.LoadImageFile(_plotInType.SpInParms.MetaFileName, GetPictureBox78)
 				End If
 			End If
 			' Counts only renders that were not cancelled.
@@ -437,8 +437,8 @@ Partial Public NotInheritable Class BAPlotFrm
 		If _settingE = 1 Then Call StartBackgroundRender()
 		If _plotEnabled Then
 			' Runs after the image load above, so the metafile is read before it is removed.
-			If PathHelper.IsEmptyName(_plotInType.SPL.MetaFileName) <> 0 Then
-				Call PathHelper.DelTree(_plotInType.SPL.MetaFileName)
+			If PathHelper.IsEmptyName(_plotInType.SpInParms.MetaFileName) <> 0 Then
+				Call PathHelper.DelTree(_plotInType.SpInParms.MetaFileName)
 			End If
 		End If
 	End Sub

@@ -378,7 +378,7 @@ Partial Public NotInheritable Class BAPlotFrm
 
 			_settingD = 1
 
-			If _plotInType.SPL.GraphicsInitType = 1 AndAlso _plotStyleIndex = 1 Then
+			If _plotInType.SpInParms.GraphicsInitType = 1 AndAlso _plotStyleIndex = 1 Then
 				PlotPresets.BuildPlotInput(_plot.Ex, _plotInType)
 
 				' Reset so the plot input is rebuilt only once and not on every redraw.

@@ -220,7 +220,7 @@ Partial Public Class BAPlotFrm
     Private Sub OnGraphicsInitChanged(ByVal sender As Object, ByVal e As EventArgs)
         ' Types 0 and 1 map the checkbox to IsPrinting and type 2 maps it to IsSaved. Any other
         ' type ignores the checkbox.
-        Select Case _plotInType.SPL.GraphicsInitType
+        Select Case _plotInType.SpInParms.GraphicsInitType
             Case 0, 1
                 GlobalSettings.IsPrinting = GetCheckBox74().Checked
             Case 2

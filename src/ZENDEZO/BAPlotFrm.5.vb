@@ -24,7 +24,7 @@ Partial Public NotInheritable Class BAPlotFrm
     ''' This reads only SPL.PlotSubType, so it does not depend on the plot's stored options.
     ''' </summary>
     Private Sub SetDefaultSubtypeText()
-        Select Case _plotInType.SPL.PlotSubType
+        Select Case _plotInType.SpInParms.PlotSubType
             Case 3
                 _subtitleText = StringTable.ReadString(46208)
                 _footnoteText = StringTable.ReadString(46311)
@@ -53,7 +53,7 @@ Partial Public NotInheritable Class BAPlotFrm
         ' Stays 1 while controls are being set up, and is cleared only after all of them are
         ' initialised and before rendering starts.
         _loadingFlag = 1
-        _plotInType.SPL.Formtype = _formTypeIndex
+        _plotInType.SpInParms.Formtype = _formTypeIndex
 
         Cursor.Current = Cursors.WaitCursor
 
@@ -63,9 +63,9 @@ Partial Public NotInheritable Class BAPlotFrm
 
         GetButton66.Visible = (GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test)
 
-        If _plotInType.SPL.ShowNoInt = 0 Then CheckBox06.Visible = False
+        If _plotInType.SpInParms.ShowNoInt = 0 Then CheckBox06.Visible = False
 
-        If _plotInType.SPL.ShowAlpha = 0 Then
+        If _plotInType.SpInParms.ShowAlpha = 0 Then
             Label02.Visible = False
             SpinBox03.Visible = False
             SpinBox04.Visible = False
@@ -73,7 +73,7 @@ Partial Public NotInheritable Class BAPlotFrm
             SpinBox05.Visible = False
         End If
 
-        If _plotInType.SPL.GraphicsInitType = 1 Then
+        If _plotInType.SpInParms.GraphicsInitType = 1 Then
             CurveFitting.UniqueNameCounter += 1
             With GetCheckBox74
                 .Visible = GlobalSettings.IsSelectionActive
@@ -82,16 +82,16 @@ Partial Public NotInheritable Class BAPlotFrm
             End With
             ' Each init type gets its own unique metafile name. The file is deleted on closing
             ' when _settingD is 0.
-            _plotInType.SPL.MetaFileName = CurveFitting.GenerateUniqueName("BAPlot.emf")
+            _plotInType.SpInParms.MetaFileName = CurveFitting.GenerateUniqueName("BAPlot.emf")
 
 
             'If this is the first run of the form, then set the subtype = default subtype
             If _plotInType.InString = "" Then
-                _plot.SetDefaultOptions(_plotInType.SPL.PlotSubType, _plotInType.SPL.Agr)
+                _plot.SetDefaultOptions(_plotInType.SpInParms.PlotSubType, _plotInType.SpInParms.Agr)
                 _plotInType.InString = _plot.SaveToString()
             End If
 
-            _plot.PlotSubType = _plotInType.SPL.PlotSubType
+            _plot.PlotSubType = _plotInType.SpInParms.PlotSubType
             SetDefaultSubtypeText()
 
             ' The stored options replace the defaults, while the subtitle and footnote come from
@@ -102,19 +102,19 @@ Partial Public NotInheritable Class BAPlotFrm
             get_ButtonSlot31.Visible = True
             GetButton86.Text = "Click to discontinue the Input columns"
 
-        ElseIf _plotInType.SPL.GraphicsInitType = 2 Then
+        ElseIf _plotInType.SpInParms.GraphicsInitType = 2 Then
             With GetCheckBox74
                 .Visible = True
                 .Checked = False
                 .Text = GlobalSettings.LocalizedTextOne
             End With
 
-            _plotInType.SPL.MetaFileName = CurveFitting.GenerateUniqueName("BAPlotGP.emf")
-            _plot.PlotSubType = _plotInType.SPL.PlotSubType
+            _plotInType.SpInParms.MetaFileName = CurveFitting.GenerateUniqueName("BAPlotGP.emf")
+            _plot.PlotSubType = _plotInType.SpInParms.PlotSubType
 
             'If this is the first run of the form, then set the subtype = default subtype
             If _plotInType.InString = "" Then
-                _plot.SetDefaultOptions(_plotInType.SPL.PlotSubType, _plotInType.SPL.Agr)
+                _plot.SetDefaultOptions(_plotInType.SpInParms.PlotSubType, _plotInType.SpInParms.Agr)
                 _plotInType.InString = _plot.SaveToString()
             End If
 
@@ -126,15 +126,15 @@ Partial Public NotInheritable Class BAPlotFrm
             GetButton86.Text = "Column Assignment Done"
         Else
             ' In this branch defaults are applied every time, and no stored string is loaded.
-            _plot.PlotSubType = _plotInType.SPL.PlotSubType
-            _plot.SetDefaultOptions(_plotInType.SPL.PlotSubType, _plotInType.SPL.Agr)
+            _plot.PlotSubType = _plotInType.SpInParms.PlotSubType
+            _plot.SetDefaultOptions(_plotInType.SpInParms.PlotSubType, _plotInType.SpInParms.Agr)
             SetDefaultSubtypeText()
             PlotPresets.BuildPlotInput(_plot.Ex, _plotInType)
 
             get_ButtonSlot31.Visible = True
             GetButton86.Text = "Click to discontinue the Input columns"
         End If
-        AxisHelper.SetAxisLabels(_plot.Axis, _plotInType.SPL.Labels)
+        AxisHelper.SetAxisLabels(_plot.Axis, _plotInType.SpInParms.Labels)
 
         ' This follows the slot button, so it must come after the branch that sets that button's
         ' visibility.
@@ -211,9 +211,9 @@ Partial Public NotInheritable Class BAPlotFrm
         ' may still be running after this point.
         If _settingD = 1 Then GetBackgroundWorker94.CancelAsync()
 
-        If Not PathHelper.IsEmptyName(_plotInType.SPL.MetaFileName) = Nothing Then
+        If Not PathHelper.IsEmptyName(_plotInType.SpInParms.MetaFileName) = Nothing Then
             'Delete Temporary Metafiles
-            If _settingD = 0 Then PathHelper.DeleteFile(_plotInType.SPL.MetaFileName)
+            If _settingD = 0 Then PathHelper.DeleteFile(_plotInType.SpInParms.MetaFileName)
         End If
 
     End Sub
@@ -227,7 +227,7 @@ Partial Public NotInheritable Class BAPlotFrm
     Private Sub OnFormShown(ByVal d As Object, ByVal e As EventArgs) Handles Me.Shown
         Dim tempvar As Boolean = _orangeButton.Focus()
         'Show Form Help
-        AppHost.Forms.GetInformationForm().ShowFormHelp(_plotInType.SPL.GraphicsInitType, Me)
+        AppHost.Forms.GetInformationForm().ShowFormHelp(_plotInType.SpInParms.GraphicsInitType, Me)
     End Sub
 #End Region 'Form Events
 

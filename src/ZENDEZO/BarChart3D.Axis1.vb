@@ -77,22 +77,22 @@ Partial Public NotInheritable Class BarChart3DFrm
                 ActiveTopicId = 350
                 ' Wall cases pass no AddEnds value, so the shorter argument list is used for all
                 ' six walls.
-                Reporting.AxisHelper.ShowLineStyle3DDialog(0, Reporting.StringTable.ReadString(79018), SplitButtonControl01, Chart.Wall(0).Line, FormType)
+                Reporting.AxisHelper.ShowLineStyle3DDialog(0, Reporting.StringTable.ReadString(79018), SplitButtonControl01, Chart.Wall(0).LineGroups, FormType)
             Case SplitButton6.Name
                 ActiveTopicId = 351
-                Reporting.AxisHelper.ShowLineStyle3DDialog(0, Reporting.StringTable.ReadString(79075), SplitButton6, Chart.Wall(1).Line, FormType)
+                Reporting.AxisHelper.ShowLineStyle3DDialog(0, Reporting.StringTable.ReadString(79075), SplitButton6, Chart.Wall(1).LineGroups, FormType)
             Case SplitButton4.Name
                 ActiveTopicId = 352
-                Reporting.AxisHelper.ShowLineStyle3DDialog(0, Reporting.StringTable.ReadString(79134), SplitButton4, Chart.Wall(2).Line, FormType)
+                Reporting.AxisHelper.ShowLineStyle3DDialog(0, Reporting.StringTable.ReadString(79134), SplitButton4, Chart.Wall(2).LineGroups, FormType)
             Case SplitButton2.Name
                 ActiveTopicId = 353
-                Reporting.AxisHelper.ShowLineStyle3DDialog(0, Reporting.StringTable.ReadString(79183), SplitButton2, Chart.Wall(3).Line, FormType)
+                Reporting.AxisHelper.ShowLineStyle3DDialog(0, Reporting.StringTable.ReadString(79183), SplitButton2, Chart.Wall(3).LineGroups, FormType)
             Case SplitButtonControl03.Name
                 ActiveTopicId = 354
-                Reporting.AxisHelper.ShowLineStyle3DDialog(0, Reporting.StringTable.ReadString(79236), SplitButtonControl03, Chart.Wall(4).Line, FormType)
+                Reporting.AxisHelper.ShowLineStyle3DDialog(0, Reporting.StringTable.ReadString(79236), SplitButtonControl03, Chart.Wall(4).LineGroups, FormType)
             Case SplitButtonControl05.Name
                 ActiveTopicId = 355
-                Reporting.AxisHelper.ShowLineStyle3DDialog(0, Reporting.StringTable.ReadString(79295), SplitButtonControl05, Chart.Wall(5).Line, FormType)
+                Reporting.AxisHelper.ShowLineStyle3DDialog(0, Reporting.StringTable.ReadString(79295), SplitButtonControl05, Chart.Wall(5).LineGroups, FormType)
         End Select
         ' The redraw runs after whichever dialog was shown has closed, so the chart reflects the
         ' edited style.

@@ -110,17 +110,17 @@ Partial Public NotInheritable Class BarChart3DFrm
             Case SplitButtonMain.Name
                 PlotRenderer3.DrawStyledLinePreview(iSelectedIndex, SplitButtonMain, Chart.ReferenceValueFrame.Line)
             Case SplitButtonControl01.Name
-                PlotRenderer3.DrawStyledLinePreview(iSelectedIndex, SplitButtonControl01, Chart.Wall(0).LineColor)
+                PlotRenderer3.DrawStyledLinePreview(iSelectedIndex, SplitButtonControl01, Chart.Wall(0).LineGroups)
             Case SplitButton6.Name
-                PlotRenderer3.DrawStyledLinePreview(iSelectedIndex, SplitButton6, Chart.Wall(1).LineColor)
+                PlotRenderer3.DrawStyledLinePreview(iSelectedIndex, SplitButton6, Chart.Wall(1).LineGroups)
             Case SplitButton4.Name
-                PlotRenderer3.DrawStyledLinePreview(iSelectedIndex, SplitButton4, Chart.Wall(2).LineColor)
+                PlotRenderer3.DrawStyledLinePreview(iSelectedIndex, SplitButton4, Chart.Wall(2).LineGroups)
             Case SplitButton2.Name
-                PlotRenderer3.DrawStyledLinePreview(iSelectedIndex, SplitButton2, Chart.Wall(3).LineColor)
+                PlotRenderer3.DrawStyledLinePreview(iSelectedIndex, SplitButton2, Chart.Wall(3).LineGroups)
             Case SplitButtonControl03.Name
-                PlotRenderer3.DrawStyledLinePreview(iSelectedIndex, SplitButtonControl03, Chart.Wall(4).LineColor)
+                PlotRenderer3.DrawStyledLinePreview(iSelectedIndex, SplitButtonControl03, Chart.Wall(4).LineGroups)
             Case SplitButtonControl05.Name
-                PlotRenderer3.DrawStyledLinePreview(iSelectedIndex, SplitButtonControl05, Chart.Wall(5).LineColor)
+                PlotRenderer3.DrawStyledLinePreview(iSelectedIndex, SplitButtonControl05, Chart.Wall(5).LineGroups)
         End Select
         ' Redraws after every style change, even when no case matched the sender.
         RenderChart(False)

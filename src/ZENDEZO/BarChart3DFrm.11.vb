@@ -40,28 +40,28 @@ Partial Public NotInheritable Class BarChart3DFrm
                 TempButton = get_SplitButton7()
                 ' Wall indexes 0 to 5 follow the order of the six wall buttons; keep both handlers
                 ' in step when adding or moving a wall.
-                PlotRenderer3.RenderColorButton(i, TempButton, Chart.Wall(0).Area.Fill.SolidColor)
+                PlotRenderer3.RenderColorButton(i, TempButton, Chart.Wall(0).FillFormat.Fill.SolidColor)
                 set_SplitButton7(CType(TempButton, SplitButton))
 
             Case get_SplitButton5().Name
                 TempButton = get_SplitButton5()
-                PlotRenderer3.RenderColorButton(i, TempButton, Chart.Wall(1).Area.Fill.SolidColor)
+                PlotRenderer3.RenderColorButton(i, TempButton, Chart.Wall(1).FillFormat.Fill.SolidColor)
                 set_SplitButton5(CType(TempButton, SplitButton))
             Case get_SplitButton3().Name
                 TempButton = get_SplitButton3()
-                PlotRenderer3.RenderColorButton(i, TempButton, Chart.Wall(2).Area.Fill.SolidColor)
+                PlotRenderer3.RenderColorButton(i, TempButton, Chart.Wall(2).FillFormat.Fill.SolidColor)
                 set_SplitButton3(CType(TempButton, SplitButton))
             Case get_SplitButton1().Name
                 TempButton = get_SplitButton1()
-                PlotRenderer3.RenderColorButton(i, TempButton, Chart.Wall(3).Area.Fill.SolidColor)
+                PlotRenderer3.RenderColorButton(i, TempButton, Chart.Wall(3).FillFormat.Fill.SolidColor)
                 set_SplitButton1(CType(TempButton, SplitButton))
             Case get_SplitButtonControl02().Name
                 TempButton = get_SplitButtonControl02()
-                PlotRenderer3.RenderColorButton(i, TempButton, Chart.Wall(4).Area.Fill.SolidColor)
+                PlotRenderer3.RenderColorButton(i, TempButton, Chart.Wall(4).FillFormat.Fill.SolidColor)
                 set_SplitButtonControl02(CType(TempButton, SplitButton))
             Case get_SplitButtonControl04().Name
                 TempButton = get_SplitButtonControl04()
-                PlotRenderer3.RenderColorButton(i, TempButton, Chart.Wall(5).Area.Fill.SolidColor)
+                PlotRenderer3.RenderColorButton(i, TempButton, Chart.Wall(5).FillFormat.Fill.SolidColor)
                 set_SplitButtonControl04(CType(TempButton, SplitButton))
 
             Case Light_Color_Button().Name
@@ -123,32 +123,32 @@ Partial Public NotInheritable Class BarChart3DFrm
             Case get_SplitButton7().Name
                 ActiveTopicId = 70
                 TempButton = get_SplitButton7()
-                PlotRenderer3.EditColor(TempButton, Chart.Wall(0).Area.Fill.SolidColor, FormType)
+                PlotRenderer3.EditColor(TempButton, Chart.Wall(0).FillFormat.Fill.SolidColor, FormType)
                 set_SplitButton7(CType(TempButton, SplitButton))
             Case get_SplitButton5().Name
                 ActiveTopicId = 71
                 TempButton = get_SplitButton5()
-                PlotRenderer3.EditColor(TempButton, Chart.Wall(1).Area.Fill.SolidColor, FormType)
+                PlotRenderer3.EditColor(TempButton, Chart.Wall(1).FillFormat.Fill.SolidColor, FormType)
                 set_SplitButton5(CType(TempButton, SplitButton))
             Case get_SplitButton3().Name
                 ActiveTopicId = 72
                 TempButton = get_SplitButton3()
-                PlotRenderer3.EditColor(TempButton, Chart.Wall(2).Area.Fill.SolidColor, FormType)
+                PlotRenderer3.EditColor(TempButton, Chart.Wall(2).FillFormat.Fill.SolidColor, FormType)
                 set_SplitButton3(CType(TempButton, SplitButton))
             Case get_SplitButton1().Name
                 ActiveTopicId = 73
                 TempButton = get_SplitButton1()
-                PlotRenderer3.EditColor(TempButton, Chart.Wall(3).Area.Fill.SolidColor, FormType)
+                PlotRenderer3.EditColor(TempButton, Chart.Wall(3).FillFormat.Fill.SolidColor, FormType)
                 set_SplitButton1(CType(TempButton, SplitButton))
             Case get_SplitButtonControl02().Name
                 ActiveTopicId = 74
                 TempButton = get_SplitButtonControl02()
-                PlotRenderer3.EditColor(TempButton, Chart.Wall(4).Area.Fill.SolidColor, FormType)
+                PlotRenderer3.EditColor(TempButton, Chart.Wall(4).FillFormat.Fill.SolidColor, FormType)
                 set_SplitButtonControl02(CType(TempButton, SplitButton))
             Case get_SplitButtonControl04().Name
                 ActiveTopicId = 75
                 TempButton = get_SplitButtonControl04()
-                PlotRenderer3.EditColor(TempButton, Chart.Wall(5).Area.Fill.SolidColor, FormType)
+                PlotRenderer3.EditColor(TempButton, Chart.Wall(5).FillFormat.Fill.SolidColor, FormType)
                 set_SplitButtonControl04(CType(TempButton, SplitButton))
 
             Case Light_Color_Button().Name

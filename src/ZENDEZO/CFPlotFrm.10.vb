@@ -196,8 +196,8 @@ Namespace ZENDEZO
             Cursor.Current = Cursors.WaitCursor
             ' The plot is reset to the defaults for the input's subtype, then the input's axis
             ' labels are applied again before the controls are reloaded.
-            _scatterPlot.Initialize(_plotInput.SPL.PlotSubType)
-            Reporting.AxisHelper.ApplyAxisLabels(_scatterPlot.Axis, _plotInput.SPL.Labels)
+            _scatterPlot.Initialize(_plotInput.ScatterParms.PlotSubType)
+            Reporting.AxisHelper.ApplyAxisLabels(_scatterPlot.Axis, _plotInput.ScatterParms.Labels)
             InitLabels()
             ' _isLoading is 1 only while InitializeEventHandlers runs.
             _isLoading = 1
@@ -222,7 +222,7 @@ Namespace ZENDEZO
                     Txt = Str.ReadToEnd
                     ' The subtype is always taken from the plot input and is set before the file
                     ' text is parsed.
-                    _scatterPlot.PlotSubType = _plotInput.SPL.PlotSubType
+                    _scatterPlot.PlotSubType = _plotInput.ScatterParms.PlotSubType
                     _scatterPlot.ParseDelimitedSpecAlt(Reporting.FormatTextConverter.FromFileText(Txt))
                     _isLoading = 1
                     InitializeEventHandlers()

@@ -34,7 +34,7 @@ Partial Public Class CFPlotFrm
             If _initialized Then
                 'adding check for minimized state needed for taskbar viewing of multiple spreadsheets
                 If Me.WindowState <> FormWindowState.Minimized Then
-                    ChartHelpers.LoadImageFile(_plotInput.SPL.MetaFileName, ImageBox1)
+                    ChartHelpers.LoadImageFile(_plotInput.ScatterParms.MetaFileName, ImageBox1)
                 End If
             End If
 
@@ -54,8 +54,8 @@ Partial Public Class CFPlotFrm
 
         If _isLoading2 Then
             ' The temporary metafile is deleted only while _isLoading2 is set.
-            If PathHelper.IsEmptyName(_plotInput.SPL.MetaFileName) <> 0 Then
-                PathHelper.KillTemp(_plotInput.SPL.MetaFileName)
+            If PathHelper.IsEmptyName(_plotInput.ScatterParms.MetaFileName) <> 0 Then
+                PathHelper.KillTemp(_plotInput.ScatterParms.MetaFileName)
             End If
         End If
     End Sub

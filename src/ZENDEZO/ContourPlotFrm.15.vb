@@ -34,11 +34,11 @@ Partial Public NotInheritable Class ContourPlotFrm
         BindSymbolSplitButton(SplitButton, ContourPlot.DataSymbol)
 
         'X and Z slices
-        BindSpinBox(SpinBox25, ContourPlot.PD.XSlices)
-        BindSpinBox(SpinBox27, ContourPlot.PD.ZSlices)
+        BindSpinBox(SpinBox25, ContourPlot.PlotData.XSlices)
+        BindSpinBox(SpinBox27, ContourPlot.PlotData.ZSlices)
         ' Only Automatic enables the slice-count panel. Any other mode is treated as custom values
         ' and enables TextBox24 instead, so the two always end up in opposite states.
-        If ContourPlot.PD.ZSliceType = ContourRenderer.ZSliceMode.Automatic Then
+        If ContourPlot.PlotData.ZSliceType = ContourRenderer.ZSliceMode.Automatic Then
             RadioButton22.Checked = True
             Panel26.Enabled = True
             TextBox24.Enabled = False
@@ -87,43 +87,43 @@ Partial Public NotInheritable Class ContourPlotFrm
         SetTextBoxValue(0, TextBoxNCSlot48, CStr(ContourPlot.GradientRangeCustomMax))
 
         'Gradient Legend
-        BindCheckBox(CheckBoxNCSlot22, PanelNCSlot74, ContourPlot.GL.ShowGradientLegend)
+        BindCheckBox(CheckBoxNCSlot22, PanelNCSlot74, ContourPlot.GradientLegend.ShowGradientLegend)
 
         'Frame
-        BindCheckBox(CheckBoxNCSlot28, SplitButtonSlot24, ContourPlot.GL.ShowFrame)
+        BindCheckBox(CheckBoxNCSlot28, SplitButtonSlot24, ContourPlot.GradientLegend.ShowFrame)
 
         'Title
-        BindCheckBox(CheckBoxNCSlot80, PanelNCSlot82, ContourPlot.GL.ShowTitle)
+        BindCheckBox(CheckBoxNCSlot80, PanelNCSlot82, ContourPlot.GradientLegend.ShowTitle)
 
         'Labels
-        BindCheckBox(CheckBoxNCSlot32, PanelNCSlot92, ContourPlot.GL.ShowLabels)
+        BindCheckBox(CheckBoxNCSlot32, PanelNCSlot92, ContourPlot.GradientLegend.ShowLabels)
         Dim locationItems As String = StringTable.ReadString(138556)
-        BindComboBoxIndex(ComboBoxNCSlot36, locationItems, ContourPlot.GL.Location)
+        BindComboBoxIndex(ComboBoxNCSlot36, locationItems, ContourPlot.GradientLegend.Location)
         Dim orientationItems As String = StringTable.ReadString(138577)
-        BindComboBoxIndex(ComboBoxNCSlot86, orientationItems, ContourPlot.GL.TitleOrientation)
+        BindComboBoxIndex(ComboBoxNCSlot86, orientationItems, ContourPlot.GradientLegend.TitleOrientation)
         ' This reads the same string entry as the legend location list, so the legend, title and
         ' label location combos offer the same items and index meaning.
         Dim titleLocationItems As String = StringTable.ReadString(138556)
-        BindComboBoxIndex(ComboBox5, titleLocationItems, ContourPlot.GL.TitleLocation)
+        BindComboBoxIndex(ComboBox5, titleLocationItems, ContourPlot.GradientLegend.TitleLocation)
         Dim labelLocationItems As String = StringTable.ReadString(138556)
-        BindComboBoxIndex(ComboBox6, labelLocationItems, ContourPlot.GL.LabelLocation)
-        BindSpinBox(SpinBoxNCSlot76, ContourPlot.GL.Width)
-        BindSpinBox(SpinBoxNCSlot64, ContourPlot.GL.LabelNumber)
+        BindComboBoxIndex(ComboBox6, labelLocationItems, ContourPlot.GradientLegend.LabelLocation)
+        BindSpinBox(SpinBoxNCSlot76, ContourPlot.GradientLegend.Width)
+        BindSpinBox(SpinBoxNCSlot64, ContourPlot.GradientLegend.LabelNumber)
         ' This is the same button the frame checkbox enables, so editing this line is only
         ' possible while ShowFrame is on.
-        BindLineGroupsSplitButton(SplitButtonSlot24, ContourPlot.GL.Line)
+        BindLineGroupsSplitButton(SplitButtonSlot24, ContourPlot.GradientLegend.Line)
         Dim gradientTitleItems As String = StringTable.ReadString(138592)
-        BindComboBoxText(ComboBoxNCSlot88, gradientTitleItems, ContourPlot.GL.Title.Text)
+        BindComboBoxText(ComboBoxNCSlot88, gradientTitleItems, ContourPlot.GradientLegend.Title.Text)
 
         BindButton(ButtonNCSlot90)
         BindButton(ButtonNCSlot30)
-        SetTextBoxValue(0, TextBoxNCSlot70, ContourPlot.GL.LabelNumberMin)
+        SetTextBoxValue(0, TextBoxNCSlot70, ContourPlot.GradientLegend.LabelNumberMin)
 
-        SetTextBoxValue(0, TextBoxNCSlot66, ContourPlot.GL.LabelNumberMax)
-        SetTextBoxValue(0, TextBoxNCSlot60, ContourPlot.GL.LabelList)
+        SetTextBoxValue(0, TextBoxNCSlot66, ContourPlot.GradientLegend.LabelNumberMax)
+        SetTextBoxValue(0, TextBoxNCSlot60, ContourPlot.GradientLegend.LabelList)
         ' Only LabelType 0 selects numbered labels, enabling the count panel and locking the list
         ' box. Any other value selects the list option and reverses both.
-        Select Case ContourPlot.GL.LabelType
+        Select Case ContourPlot.GradientLegend.LabelType
             Case 0
                 PanelNCSlot62.Enabled = True
                 RadioButtonNCSlot58.Checked = True
@@ -137,12 +137,12 @@ Partial Public NotInheritable Class ContourPlotFrm
         End Select
 
 
-        BindSpinBox(SpinBoxNCSlot98, ContourPlot.GL.MarginInside)
-        BindSpinBox(SpinBoxNCSlot94, ContourPlot.GL.MarginOutside)
-        BindSpinBox(SpinBox9, ContourPlot.GL.MarginTitle)
-        BindSpinBox(SpinBox7, ContourPlot.GL.TitleRightMargin)
-        BindSpinBox(SpinBox13, ContourPlot.GL.MarginTickLabels)
-        BindSpinBox(SpinBox11, ContourPlot.GL.LabelRightMargin)
+        BindSpinBox(SpinBoxNCSlot98, ContourPlot.GradientLegend.MarginInside)
+        BindSpinBox(SpinBoxNCSlot94, ContourPlot.GradientLegend.MarginOutside)
+        BindSpinBox(SpinBox9, ContourPlot.GradientLegend.MarginTitle)
+        BindSpinBox(SpinBox7, ContourPlot.GradientLegend.TitleRightMargin)
+        BindSpinBox(SpinBox13, ContourPlot.GradientLegend.MarginTickLabels)
+        BindSpinBox(SpinBox11, ContourPlot.GradientLegend.LabelRightMargin)
         BindButton(Button15)
 
         'Titles
@@ -570,23 +570,23 @@ Partial Public NotInheritable Class ContourPlotFrm
         BindComboBoxText(ComboBoxN, gridLineItems, ContourPlot.GridLine2(1).Txt)
 
         'Background Fill
-        BindCheckBox(LabelsCheckBox, FooterPanel, ContourPlot.PD.ShowBackgroundFill)
+        BindCheckBox(LabelsCheckBox, FooterPanel, ContourPlot.PlotData.ShowBackgroundFill)
 
-        BindFillSplitButton(SplitButton022, ContourPlot.PD.BackgroundFill)
-        BindSpinBox(SpinBoxNc02, ContourPlot.PD.BackgroundTransparency)
-        BindCheckBox(GridCheckBox, RunSplitButton, ContourPlot.PD.ShowBackgroundFrame)
-        BindLineGroupsSplitButton(RunSplitButton, ContourPlot.PD.BackgroundFrame)
+        BindFillSplitButton(SplitButton022, ContourPlot.PlotData.BackgroundFill)
+        BindSpinBox(SpinBoxNc02, ContourPlot.PlotData.BackgroundTransparency)
+        BindCheckBox(GridCheckBox, RunSplitButton, ContourPlot.PlotData.ShowBackgroundFrame)
+        BindLineGroupsSplitButton(RunSplitButton, ContourPlot.PlotData.BackgroundFrame)
 
         'Interior Shaded
-        BindCheckBox(SmoothCheckBox, LegendPanel, ContourPlot.PD.ShowInteriorFill)
-        BindFillSplitButton(SplitButton01, ContourPlot.PD.InteriorFill)
-        BindSpinBox(SpinBoxNc01, ContourPlot.PD.InteriorTransparency)
-        BindSpinBox(SpinBox04, ContourPlot.PD.DataHeight)
-        BindSpinBox(SpinBox03, ContourPlot.PD.DataWidth)
-        BindSpinBox(SpinBox12, ContourPlot.PD.Margin(2))
-        BindSpinBox(SpinBox23, ContourPlot.PD.Margin(3))
-        BindSpinBox(SpinBox4, ContourPlot.PD.Margin(0))
-        BindSpinBox(SpinBox33, ContourPlot.PD.Margin(1))
+        BindCheckBox(SmoothCheckBox, LegendPanel, ContourPlot.PlotData.ShowInteriorFill)
+        BindFillSplitButton(SplitButton01, ContourPlot.PlotData.InteriorFill)
+        BindSpinBox(SpinBoxNc01, ContourPlot.PlotData.InteriorTransparency)
+        BindSpinBox(SpinBox04, ContourPlot.PlotData.DataHeight)
+        BindSpinBox(SpinBox03, ContourPlot.PlotData.DataWidth)
+        BindSpinBox(SpinBox12, ContourPlot.PlotData.Margin(2))
+        BindSpinBox(SpinBox23, ContourPlot.PlotData.Margin(3))
+        BindSpinBox(SpinBox4, ContourPlot.PlotData.Margin(0))
+        BindSpinBox(SpinBox33, ContourPlot.PlotData.Margin(1))
         BindButton(ButtonJ)
         BindButton(ButtonI)
         BindButton(ButtonL)
@@ -659,17 +659,17 @@ Partial Public NotInheritable Class ContourPlotFrm
         PopulateCommentList(0)
 
         'extra line screen stuff
-        BindSpinBox(SpinBox, ContourPlot.Ex.NumPoints)
+        BindSpinBox(SpinBox, ContourPlot.DataLimits.NumPoints)
         Dim rangeItems As String = StringTable.ReadString(139201)
-        BindComboBoxText(ComboBoxR, rangeItems, CStr(ContourPlot.Ex.XMin))
-        BindComboBoxText(ComboBoxQ, rangeItems, CStr(ContourPlot.Ex.XMax))
-        BindComboBoxText(LevelComboBox, rangeItems, CStr(ContourPlot.Ex.YMin))
-        BindComboBoxText(UnitComboBox, rangeItems, CStr(ContourPlot.Ex.YMax))
-        BindComboBoxText(ComboBoxFive, rangeItems, CStr(ContourPlot.Ex.ZMin))
-        BindComboBoxText(ComboBoxFour, rangeItems, CStr(ContourPlot.Ex.ZMax))
-        BindCheckBox(CheckBoxA, ContourPlot.Ex.XIntsOnly)
-        BindCheckBox(CheckBoxB, ContourPlot.Ex.YIntsOnly)
-        BindCheckBox(CheckBoxFour, ContourPlot.Ex.ZIntsOnly)
+        BindComboBoxText(ComboBoxR, rangeItems, CStr(ContourPlot.DataLimits.XMin))
+        BindComboBoxText(ComboBoxQ, rangeItems, CStr(ContourPlot.DataLimits.XMax))
+        BindComboBoxText(LevelComboBox, rangeItems, CStr(ContourPlot.DataLimits.YMin))
+        BindComboBoxText(UnitComboBox, rangeItems, CStr(ContourPlot.DataLimits.YMax))
+        BindComboBoxText(ComboBoxFive, rangeItems, CStr(ContourPlot.DataLimits.ZMin))
+        BindComboBoxText(ComboBoxFour, rangeItems, CStr(ContourPlot.DataLimits.ZMax))
+        BindCheckBox(CheckBoxA, ContourPlot.DataLimits.XIntsOnly)
+        BindCheckBox(CheckBoxB, ContourPlot.DataLimits.YIntsOnly)
+        BindCheckBox(CheckBoxFour, ContourPlot.DataLimits.ZIntsOnly)
 
         BindButton(ExportButton)
 

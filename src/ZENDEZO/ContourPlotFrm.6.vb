@@ -131,11 +131,11 @@ Partial Public NotInheritable Class ContourPlotFrm
                 Case GridCheckBox.Name
                     ' The background frame, background fill and interior fill each enable one
                     ' control and affect nothing else on the form.
-                    Reporting.PlotRenderer3.BindCheckState(GridCheckBox, RunSplitButton, ContourPlot.PD.ShowBackgroundFrame)
+                    Reporting.PlotRenderer3.BindCheckState(GridCheckBox, RunSplitButton, ContourPlot.PlotData.ShowBackgroundFrame)
                 Case LabelsCheckBox.Name
-                    Reporting.PlotRenderer3.BindCheckState(LabelsCheckBox, FooterPanel, ContourPlot.PD.ShowBackgroundFill)
+                    Reporting.PlotRenderer3.BindCheckState(LabelsCheckBox, FooterPanel, ContourPlot.PlotData.ShowBackgroundFill)
                 Case SmoothCheckBox.Name
-                    Reporting.PlotRenderer3.BindCheckState(SmoothCheckBox, LegendPanel, ContourPlot.PD.ShowInteriorFill)
+                    Reporting.PlotRenderer3.BindCheckState(SmoothCheckBox, LegendPanel, ContourPlot.PlotData.ShowInteriorFill)
 
                 Case CheckBox17.Name
                     ' The four axis-label boxes map to Axis(0) through Axis(3) in the order
@@ -361,26 +361,26 @@ Partial Public NotInheritable Class ContourPlotFrm
                     ' flag and recalculates no limits itself. The flag is set before the binding,
                     ' and the same applies to the Y and Z integer-only boxes.
                     _dataLimitsChanged = 1
-                    Reporting.PlotRenderer3.BindCheckState(CheckBoxA, ContourPlot.Ex.XIntsOnly)
+                    Reporting.PlotRenderer3.BindCheckState(CheckBoxA, ContourPlot.DataLimits.XIntsOnly)
                 Case CheckBoxB.Name
                     _dataLimitsChanged = 1
-                    Reporting.PlotRenderer3.BindCheckState(CheckBoxB, ContourPlot.Ex.YIntsOnly)
+                    Reporting.PlotRenderer3.BindCheckState(CheckBoxB, ContourPlot.DataLimits.YIntsOnly)
                 Case CheckBoxFour.Name
                     _dataLimitsChanged = 1
-                    Reporting.PlotRenderer3.BindCheckState(CheckBoxFour, ContourPlot.Ex.ZIntsOnly)
+                    Reporting.PlotRenderer3.BindCheckState(CheckBoxFour, ContourPlot.DataLimits.ZIntsOnly)
                 Case CheckBoxNCSlot08.Name
                     ' The gradient fill and gradient legend options each enable their own panel.
                     ' Frame, title and labels of the gradient legend are separate switches under
                     ' ContourPlot.GL.
                     Reporting.PlotRenderer3.BindCheckState(CheckBoxNCSlot08, PanelNCSlot10, ContourPlot.ShowGradientFill)
                 Case CheckBoxNCSlot22.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBoxNCSlot22, PanelNCSlot74, ContourPlot.GL.ShowGradientLegend)
+                    Reporting.PlotRenderer3.BindCheckState(CheckBoxNCSlot22, PanelNCSlot74, ContourPlot.GradientLegend.ShowGradientLegend)
                 Case CheckBoxNCSlot28.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBoxNCSlot28, SplitButtonSlot24, ContourPlot.GL.ShowFrame)
+                    Reporting.PlotRenderer3.BindCheckState(CheckBoxNCSlot28, SplitButtonSlot24, ContourPlot.GradientLegend.ShowFrame)
                 Case CheckBoxNCSlot80.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBoxNCSlot80, PanelNCSlot82, ContourPlot.GL.ShowTitle)
+                    Reporting.PlotRenderer3.BindCheckState(CheckBoxNCSlot80, PanelNCSlot82, ContourPlot.GradientLegend.ShowTitle)
                 Case CheckBoxNCSlot32.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBoxNCSlot32, PanelNCSlot92, ContourPlot.GL.ShowLabels)
+                    Reporting.PlotRenderer3.BindCheckState(CheckBoxNCSlot32, PanelNCSlot92, ContourPlot.GradientLegend.ShowLabels)
 
             End Select
 

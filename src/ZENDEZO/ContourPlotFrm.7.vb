@@ -414,16 +414,16 @@ Partial Class ContourPlotFrm
             Case GetButtonNCSlot90().Name
                 OperationCode = 330
                 cbutton2 = GetButtonNCSlot90()
-                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.GL.Title, StringTable.ReadString(137730), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.GradientLegend.Title, StringTable.ReadString(137730), FormType)
                 Call SetButtonNCSlot91(DirectCast(cbutton2, ButtonNC))
             Case GetButtonNCSlot30().Name
                 OperationCode = 331
                 cbutton2 = GetButtonNCSlot30()
-                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.GL.Label, StringTable.ReadString(137817), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.GradientLegend.Label, StringTable.ReadString(137817), FormType)
                 Call SetButtonNCSlot31(DirectCast(cbutton2, ButtonNC))
             Case get_Button15().Name
                 OperationCode = 332
-                Call AxisHelper.EditNumberFormat(StringTable.ReadString(137904), ContourPlot.GL.LabelFormat, FormType)
+                Call AxisHelper.EditNumberFormat(StringTable.ReadString(137904), ContourPlot.GradientLegend.LabelFormat, FormType)
             Case get_Button41().Name
                 OperationCode = 601
                 Call AxisHelper.ShowLineFormDialog(StringTable.ReadString(137959), ContourPlot.ContourLines.Line, ContourPlot.ContourLines.LineAddEnds, FormType)

@@ -38,11 +38,11 @@ Partial Public NotInheritable Class ForestPlotFrm
             Case chkBarLineShow.Name
                 PlotRenderer3.ToggleControlAndFlag(chkBarLineShow, pnlBarLineShow, PlotStructure.BarS.ShowLine)
             Case chkSubBackFrameShow.Name
-                PlotRenderer3.ToggleControlAndFlag(chkSubBackFrameShow, pnlSubBackFrameShow, PlotStructure.PD.ShowBackgroundFrame)
+                PlotRenderer3.ToggleControlAndFlag(chkSubBackFrameShow, pnlSubBackFrameShow, PlotStructure.PlotData.ShowBackgroundFrame)
             Case chkSubBackFillShow.Name
-                PlotRenderer3.ToggleControlAndFlag(chkSubBackFillShow, pnlSubBackFillShow, PlotStructure.PD.ShowBackgroundFill)
+                PlotRenderer3.ToggleControlAndFlag(chkSubBackFillShow, pnlSubBackFillShow, PlotStructure.PlotData.ShowBackgroundFill)
             Case chkSubBorderFillShow.Name
-                PlotRenderer3.ToggleControlAndFlag(chkSubBorderFillShow, pnlSubBorderFillShow, PlotStructure.PD.ShowInteriorFill)
+                PlotRenderer3.ToggleControlAndFlag(chkSubBorderFillShow, pnlSubBorderFillShow, PlotStructure.PlotData.ShowInteriorFill)
             Case chkTitleXAxBoxShow.Name
                 PlotRenderer3.ToggleControlAndFlag(chkTitleXAxBoxShow, pnlTitleXAxBoxShow, PlotStructure.Axis(0).Label.Active)
             Case chkTitleYAxBoxShow.Name

@@ -67,7 +67,7 @@ Partial Class ForestPlotFrm
                     ' The second argument swaps between 12 and 10 with orientation. Axes 0 and 1
                     ' get 12 when Orientation is 0, and axes 2 and 3 get 10, so each pair always
                     ' takes the opposite value of the other.
-                    If PlotStructure.PD.Orientation = 0 Then
+                    If PlotStructure.PlotData.Orientation = 0 Then
                         x = 12
                     Else
                         x = 10
@@ -76,7 +76,7 @@ Partial Class ForestPlotFrm
 
                 Case (ButtonName = GetButtonControl12().Name)
                     _activeItemCode = 110
-                    If PlotStructure.PD.Orientation = 0 Then
+                    If PlotStructure.PlotData.Orientation = 0 Then
                         x = 12
                     Else
                         x = 10
@@ -85,7 +85,7 @@ Partial Class ForestPlotFrm
 
                 Case (ButtonName = GetButtonControl01().Name)
                     _activeItemCode = 111
-                    If PlotStructure.PD.Orientation = 0 Then
+                    If PlotStructure.PlotData.Orientation = 0 Then
                         x = 10
                     Else
                         x = 12
@@ -94,7 +94,7 @@ Partial Class ForestPlotFrm
 
                 Case (ButtonName = GetButtonControl10().Name)
                     _activeItemCode = 112
-                    If PlotStructure.PD.Orientation = 0 Then
+                    If PlotStructure.PlotData.Orientation = 0 Then
                         x = 10
                     Else
                         x = 12
@@ -114,7 +114,7 @@ Partial Class ForestPlotFrm
                     AxisHelper.EditTextLine(1, x, StringTable.ReadString(87096), PlotStructure.Axis(1).Ref.Label, FormKind)
 
                 Case (ButtonName = GetButtonControl16().Name)
-                    If PlotStructure.PD.Orientation = 0 Then
+                    If PlotStructure.PlotData.Orientation = 0 Then
                         x = 13
                     Else
                         x = 3
@@ -124,7 +124,7 @@ Partial Class ForestPlotFrm
 
                 Case (ButtonName = GetButtonControl08().Name)
                     _activeItemCode = 116
-                    If PlotStructure.PD.Orientation = 0 Then
+                    If PlotStructure.PlotData.Orientation = 0 Then
                         x = 13
                     Else
                         x = 3
@@ -215,7 +215,7 @@ Partial Class ForestPlotFrm
 
                 Case (ButtonName = GetApplyButton().Name)
                     _activeItemCode = 62
-                    If PlotStructure.PD.Orientation = 0 Then
+                    If PlotStructure.PlotData.Orientation = 0 Then
                         x = 12
                     Else
                         x = 10

@@ -91,31 +91,31 @@ Partial Public NotInheritable Class ForestPlotFrm
                 _exGroupsChanged = 1
                 ' Unparsable text gives 0. The value is then made positive, and 0 becomes 1.0.
                 ' "-2.5" gives 2.5, and "abc" gives 1.0.
-                NumberParser.ParseNumberOrZero(GetOrderComboBox().Text, PlotStructure.Ex.XMin)
-                PlotStructure.Ex.XMin = Math.Abs(PlotStructure.Ex.XMin)
-                If PlotStructure.Ex.XMin = 0 Then PlotStructure.Ex.XMin = 1.0
+                NumberParser.ParseNumberOrZero(GetOrderComboBox().Text, PlotStructure.DataLimits.XMin)
+                PlotStructure.DataLimits.XMin = Math.Abs(PlotStructure.DataLimits.XMin)
+                If PlotStructure.DataLimits.XMin = 0 Then PlotStructure.DataLimits.XMin = 1.0
             Case GetScaleComboBox().Name
                 _exGroupsChanged = 1
-                NumberParser.ParseNumberOrZero(GetScaleComboBox().Text, PlotStructure.Ex.XMax)
-                PlotStructure.Ex.XMax = Math.Abs(PlotStructure.Ex.XMax)
-                If PlotStructure.Ex.XMax = 0 Then PlotStructure.Ex.XMax = 1.0
+                NumberParser.ParseNumberOrZero(GetScaleComboBox().Text, PlotStructure.DataLimits.XMax)
+                PlotStructure.DataLimits.XMax = Math.Abs(PlotStructure.DataLimits.XMax)
+                If PlotStructure.DataLimits.XMax = 0 Then PlotStructure.DataLimits.XMax = 1.0
             Case GetColorComboBox().Name
                 _exGroupsChanged = 1
                 ' A zero result is replaced by 1.0, so this value is never zero here.
-                PlotStructure.Ex.Y2Min = ListSamples.ClampAbsInteger(GetColorComboBox().Text, 1, 100000000)
-                If PlotStructure.Ex.Y2Min = 0 Then PlotStructure.Ex.Y2Min = 1.0
+                PlotStructure.DataLimits.Y2Min = ListSamples.ClampAbsInteger(GetColorComboBox().Text, 1, 100000000)
+                If PlotStructure.DataLimits.Y2Min = 0 Then PlotStructure.DataLimits.Y2Min = 1.0
             Case GetFontComboBox().Name
                 _exGroupsChanged = 1
-                PlotStructure.Ex.Y2Max = ListSamples.ClampAbsInteger(GetFontComboBox().Text, 1, 100000000)
-                If PlotStructure.Ex.Y2Max = 0 Then PlotStructure.Ex.Y2Max = 1.0
+                PlotStructure.DataLimits.Y2Max = ListSamples.ClampAbsInteger(GetFontComboBox().Text, 1, 100000000)
+                If PlotStructure.DataLimits.Y2Max = 0 Then PlotStructure.DataLimits.Y2Max = 1.0
             Case ComboBox12().Name
                 _exGroupsChanged = 1
                 ' Unlike the limits above, Y1Min and Y1Max keep zero and negative values
                 ' unchanged.
-                NumberParser.ParseNumberOrZero(ComboBox12().Text, PlotStructure.Ex.Y1Min)
+                NumberParser.ParseNumberOrZero(ComboBox12().Text, PlotStructure.DataLimits.Y1Min)
             Case ComboBox11().Name
                 _exGroupsChanged = 1
-                NumberParser.ParseNumberOrZero(ComboBox11().Text, PlotStructure.Ex.Y1Max)
+                NumberParser.ParseNumberOrZero(ComboBox11().Text, PlotStructure.DataLimits.Y1Max)
             Case ComboBox09().Name
                 PlotStructure.GridLine1(0).Txt = ComboBox09().Text
                 ' Any of the four grid-line texts rebuilds the extra lines from all four texts.

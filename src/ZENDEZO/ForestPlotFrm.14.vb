@@ -25,9 +25,9 @@ Namespace ZENDEZO
           lay = PlotStructure.Labs.Comments(GetCheckedListBox22().SelectedIndex + 1).LayType
           PlotStructure.Labs.Comments(GetCheckedListBox22().SelectedIndex + 1).ShiftH(lay) = CInt(GetSpinBox03().Value)
         ElseIf ctlName = GetSpinBoxD().Name Then
-          PlotStructure.PD.DataWidth = CInt(GetSpinBoxD().Value)
+          PlotStructure.PlotData.DataWidth = CInt(GetSpinBoxD().Value)
         ElseIf ctlName = GetSpinBoxE().Name Then
-          PlotStructure.PD.DataHeight = CInt(GetSpinBoxE().Value)
+          PlotStructure.PlotData.DataHeight = CInt(GetSpinBoxE().Value)
         ElseIf ctlName = GetSpinBox19().Name Then
           PlotStructure.Legend.MarginInside(0) = CInt(GetSpinBox19().Value)
         ElseIf ctlName = GetSpinBox18().Name Then
@@ -134,27 +134,27 @@ Namespace ZENDEZO
         ElseIf ctlName = GetSpinBox012().Name Then
           ' The spin box names do not follow the slot order. 043 sets Margin(0), 033 sets
           ' Margin(1), 012 sets Margin(2) and 023 sets Margin(3).
-          PlotStructure.PD.Margin(2) = CInt(GetSpinBox012().Value)
+          PlotStructure.PlotData.Margin(2) = CInt(GetSpinBox012().Value)
         ElseIf ctlName = GetSpinBox023().Name Then
-          PlotStructure.PD.Margin(3) = CInt(GetSpinBox023().Value)
+          PlotStructure.PlotData.Margin(3) = CInt(GetSpinBox023().Value)
         ElseIf ctlName = GetSpinBox043().Name Then
-          PlotStructure.PD.Margin(0) = CInt(GetSpinBox043().Value)
+          PlotStructure.PlotData.Margin(0) = CInt(GetSpinBox043().Value)
         ElseIf ctlName = GetSpinBox033().Name Then
-          PlotStructure.PD.Margin(1) = CInt(GetSpinBox033().Value)
+          PlotStructure.PlotData.Margin(1) = CInt(GetSpinBox033().Value)
         ElseIf ctlName = GetSpinBoxNc47().Name Then
-          PlotStructure.PD.BackgroundTransparency = CInt(GetSpinBoxNc47().Value)
+          PlotStructure.PlotData.BackgroundTransparency = CInt(GetSpinBoxNc47().Value)
         ElseIf ctlName = GetSpinBoxNc46().Name Then
-          PlotStructure.PD.InteriorTransparency = CInt(GetSpinBoxNc46().Value)
+          PlotStructure.PlotData.InteriorTransparency = CInt(GetSpinBoxNc46().Value)
         ElseIf ctlName = GetSpinBoxA().Name Then
           PlotStructure.Legend.Transparency = CInt(GetSpinBoxA().Value)
         ElseIf ctlName = GetSpinBoxG().Name Then
           ' Records that the group counts were edited. This handler only ever sets the flag to 1
           ' and never clears it.
           _exGroupsChanged = 1
-          PlotStructure.Ex.NumGrp1s = CInt(GetSpinBoxG().Value)
+          PlotStructure.DataLimits.NumGrp1s = CInt(GetSpinBoxG().Value)
         ElseIf ctlName = GetScaleSpinBox().Name Then
           _exGroupsChanged = 1
-          PlotStructure.Ex.NumGrp2s = CInt(GetScaleSpinBox().Value)
+          PlotStructure.DataLimits.NumGrp2s = CInt(GetScaleSpinBox().Value)
         End If
         ' The plot is redrawn after every change once the form is initialized, even when no branch
         ' matched the sender.

@@ -102,7 +102,7 @@ Partial Public Class ForestPlotFrm
 
         ' An Orientation of 1 checks LinearRadioButton2 and 0 checks LogRadioButton2. Any other
         ' value leaves both radios unchanged.
-        Select Case PlotStructure.PD.Orientation
+        Select Case PlotStructure.PlotData.Orientation
             Case 1 : GetLinearRadioButton2().Checked = True
             Case 0 : GetLogRadioButton2().Checked = True
         End Select
@@ -665,46 +665,46 @@ Partial Public Class ForestPlotFrm
 
         chk = CheckBox01()
         ctl = Panel03()
-        Call BindCheckBoxEnable(chk, ctl, PlotStructure.PD.ShowBackgroundFrame)
+        Call BindCheckBoxEnable(chk, ctl, PlotStructure.PlotData.ShowBackgroundFrame)
         Call SetPanel032(CType(ctl, PanelNC))
         Call SetCheckBox013(CType(chk, CheckBoxNC))
         chk = CheckBox02()
         ctl = Panel06()
-        Call BindCheckBoxEnable(chk, ctl, PlotStructure.PD.ShowBackgroundFill)
+        Call BindCheckBoxEnable(chk, ctl, PlotStructure.PlotData.ShowBackgroundFill)
         Call SetPanel064(CType(ctl, PanelNC))
         Call SetCheckBox02(CType(chk, CheckBoxNC))
         chk = CheckBox03()
         ctl = Panel05()
-        Call BindCheckBoxEnable(chk, ctl, PlotStructure.PD.ShowInteriorFill)
+        Call BindCheckBoxEnable(chk, ctl, PlotStructure.PlotData.ShowInteriorFill)
         Call SetPanel05(CType(ctl, PanelNC))
         Call SetCheckBox032(CType(chk, CheckBoxNC))
         splitBtn = SplitButton01()
-        Call BindLineGroupButtons(splitBtn, PlotStructure.PD.BackgroundFrame)
+        Call BindLineGroupButtons(splitBtn, PlotStructure.PlotData.BackgroundFrame)
         Call SetSplitButton01(splitBtn)
         splitBtn = GetSplitButton2()
-        Call BindSplitButtonFill(splitBtn, PlotStructure.PD.BackgroundFill)
+        Call BindSplitButtonFill(splitBtn, PlotStructure.PlotData.BackgroundFill)
         Call SetSplitButton2(splitBtn)
         splitBtn = GetSplitButton1()
-        Call BindSplitButtonFill(splitBtn, PlotStructure.PD.InteriorFill)
+        Call BindSplitButtonFill(splitBtn, PlotStructure.PlotData.InteriorFill)
         Call SetSplitButton12(splitBtn)
         spin = GetSpinBoxNc47()
-        Call BindSpinBox(spin, PlotStructure.PD.BackgroundTransparency)
+        Call BindSpinBox(spin, PlotStructure.PlotData.BackgroundTransparency)
         Call SetSpinBoxNc47(spin)
         spin = GetSpinBoxNc46()
-        Call BindSpinBox(spin, PlotStructure.PD.InteriorTransparency)
+        Call BindSpinBox(spin, PlotStructure.PlotData.InteriorTransparency)
         Call SetSpinBoxNc46(spin)
         spin = GetSpinBox012()
         ' The plot margins are bound out of index order (2, 3, 0, 1), each to a fixed spin box.
-        Call BindSpinBox(spin, PlotStructure.PD.Margin(2))
+        Call BindSpinBox(spin, PlotStructure.PlotData.Margin(2))
         Call SetSpinBox01(spin)
         spin = GetSpinBox023()
-        Call BindSpinBox(spin, PlotStructure.PD.Margin(3))
+        Call BindSpinBox(spin, PlotStructure.PlotData.Margin(3))
         Call SetSpinBox023(spin)
         spin = GetSpinBox043()
-        Call BindSpinBox(spin, PlotStructure.PD.Margin(0))
+        Call BindSpinBox(spin, PlotStructure.PlotData.Margin(0))
         Call SetSpinBox043(spin)
         spin = GetSpinBox033()
-        Call BindSpinBox(spin, PlotStructure.PD.Margin(1))
+        Call BindSpinBox(spin, PlotStructure.PlotData.Margin(1))
         Call SetSpinBox033(spin)
 
         chk = GetShowLabelsCheckBox()
@@ -761,10 +761,10 @@ Partial Public Class ForestPlotFrm
         Call SetGridCheckBox2(CType(chk, CheckBoxNC))
 
         spin = GetSpinBoxE()
-        Call BindSpinBox(spin, PlotStructure.PD.DataHeight)
+        Call BindSpinBox(spin, PlotStructure.PlotData.DataHeight)
         Call SetSpinBoxE(spin)
         spin = GetSpinBoxD()
-        Call BindSpinBox(spin, PlotStructure.PD.DataWidth)
+        Call BindSpinBox(spin, PlotStructure.PlotData.DataWidth)
         Call SetSpinBoxD(spin)
         ' These five panels are disabled on every call, whatever the stored settings are.
         GetPanel03().Enabled = False
@@ -951,30 +951,30 @@ Partial Public Class ForestPlotFrm
         spin = GetSpinBoxG()
         ' The example section reads NumGrp1s and NumGrp2s into spin boxes and the axis limits into
         ' text combos through CStr.
-        Call BindSpinBox(spin, PlotStructure.Ex.NumGrp1s)
+        Call BindSpinBox(spin, PlotStructure.DataLimits.NumGrp1s)
         Call SetForestSpinBox(spin)
         spin = GetScaleSpinBox()
-        Call BindSpinBox(spin, PlotStructure.Ex.NumGrp2s)
+        Call BindSpinBox(spin, PlotStructure.DataLimits.NumGrp2s)
         Call SetScaleSpinBox(spin)
         cbo = ComboBox12()
-        Call BindComboBoxText(cbo, StringTable.ReadString(80702), CStr(PlotStructure.Ex.Y1Min))
+        Call BindComboBoxText(cbo, StringTable.ReadString(80702), CStr(PlotStructure.DataLimits.Y1Min))
         Call SetComboBox122(cbo)
         cbo = ComboBox11()
-        Call BindComboBoxText(cbo, StringTable.ReadString(80813), CStr(PlotStructure.Ex.Y1Max))
+        Call BindComboBoxText(cbo, StringTable.ReadString(80813), CStr(PlotStructure.DataLimits.Y1Max))
         Call SetComboBox11(cbo)
         cbo = GetColorComboBox()
         ' Y2Min and Y2Max share one list, and XMin and XMax share another. Y1Min and Y1Max each
         ' have their own list.
-        Call BindComboBoxText(cbo, StringTable.ReadString(183417), CStr(PlotStructure.Ex.Y2Min))
+        Call BindComboBoxText(cbo, StringTable.ReadString(183417), CStr(PlotStructure.DataLimits.Y2Min))
         Call SetColorComboBox(cbo)
         cbo = GetFontComboBox()
-        Call BindComboBoxText(cbo, StringTable.ReadString(183417), CStr(PlotStructure.Ex.Y2Max))
+        Call BindComboBoxText(cbo, StringTable.ReadString(183417), CStr(PlotStructure.DataLimits.Y2Max))
         Call SetFontComboBox(cbo)
         cbo = GetOrderComboBox()
-        Call BindComboBoxText(cbo, StringTable.ReadString(183458), CStr(PlotStructure.Ex.XMin))
+        Call BindComboBoxText(cbo, StringTable.ReadString(183458), CStr(PlotStructure.DataLimits.XMin))
         Call SetOrderComboBox(cbo)
         cbo = GetScaleComboBox()
-        Call BindComboBoxText(cbo, StringTable.ReadString(183458), CStr(PlotStructure.Ex.XMax))
+        Call BindComboBoxText(cbo, StringTable.ReadString(183458), CStr(PlotStructure.DataLimits.XMax))
         Call SetScaleComboBox(cbo)
         btn = Button01()
         Call BindButton(btn)
@@ -985,7 +985,7 @@ Partial Public Class ForestPlotFrm
         ' panel, and 1 selects custom and enables it. Any other value leaves both radios and the
         ' panel as they are.
         If Not _isInitialized2 Then
-            Select Case PlotStructure.Ex.Custom
+            Select Case PlotStructure.DataLimits.Custom
                 Case 0
                     GetAutoExampleRadio().Checked = True
                     GetFooterPanel().Enabled = False

@@ -44,9 +44,9 @@ Partial Public NotInheritable Class HistogramFrm
         End If
 
         'Check to see if meta file exists
-        If PathHelper.IsEmptyName(ScatterPlot.SPL.MetaFileName) <> 0 Then
+        If PathHelper.IsEmptyName(ScatterPlot.ScatterParms.MetaFileName) <> 0 Then
             If _intSetting26 = 0 Then
-                PathHelper.DeleteDataFile(ScatterPlot.SPL.MetaFileName)
+                PathHelper.DeleteDataFile(ScatterPlot.ScatterParms.MetaFileName)
             End If
         End If
     End Sub
@@ -60,7 +60,7 @@ Partial Public NotInheritable Class HistogramFrm
         'Turn off Test License
         ButtonNC1.Visible = GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test
 
-        ScatterPlot.SPL.Formtype = _formTypeCode
+        ScatterPlot.ScatterParms.Formtype = _formTypeCode
 
         'Remove Data Tab
         TabControlNc26.TabPages(2).Dispose()
@@ -89,7 +89,7 @@ Partial Public NotInheritable Class HistogramFrm
         ChartHelpers.ApplyPictureDisplayMode(GlobalSettings.ShowLegend, ChartPictureBox, 0)
         CurveFitting.AddVideoMenuItems(PanelFive, ButtonOrange, MenuItemSeven)
 
-        Select Case ScatterPlot.SPL.GraphicsInitType
+        Select Case ScatterPlot.ScatterParms.GraphicsInitType
             Case 1
                 CurveFitting.UniqueNameCounter += 1
                 With Check_CancelInteractive
@@ -132,11 +132,11 @@ Partial Public NotInheritable Class HistogramFrm
                 PrimaryButton.Text = StringTable.ReadString(44165)
         End Select
 
-        AxisHelper.ApplyAxisLabels(_histogram.Axis, ScatterPlot.SPL.Labels)
+        AxisHelper.ApplyAxisLabels(_histogram.Axis, ScatterPlot.ScatterParms.Labels)
         ' This follows OrangeButton3 as set above; for a GraphicsInitType other than 0, 1 or 2,
         ' OrangeButton3 keeps its earlier visibility.
         HeadingLine8.Visible = OrangeButton3.Visible
-        HistogramAxis.AssignNonEmptyText(_histogram.PlotSubType, ScatterPlot.SPL.XGridValues, _histogram.GridLine1(0).Txt)
+        HistogramAxis.AssignNonEmptyText(_histogram.PlotSubType, ScatterPlot.ScatterParms.XGridValues, _histogram.GridLine1(0).Txt)
 
         LocalizeControls()
         InitializeControls()
@@ -200,7 +200,7 @@ Partial Public NotInheritable Class HistogramFrm
 
     Private Sub HandleHelpRequested(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Shown
         Dim i As Boolean = _orangeButton.Focus()
-        My.Forms.InformationFrm.GetHelp(ScatterPlot.SPL.GraphicsInitType, Me)
+        My.Forms.InformationFrm.GetHelp(ScatterPlot.ScatterParms.GraphicsInitType, Me)
     End Sub
 
     Private Sub HandleSplitterMoved(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.SplitterEventArgs)

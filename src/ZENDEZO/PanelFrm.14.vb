@@ -29,7 +29,7 @@ Partial Public NotInheritable Class PanelFrm
                     ' the end makes the next use create a fresh instance, so every field the form
                     ' needs is set again on each click.
                     Dim ScatterPlotForm1 As ScatterPlotFrm1 = ScatterPlotFrm1
-                    ScatterPlotForm1.PlotInput.SPL.GraphicsInitType = 1
+                    ScatterPlotForm1.PlotInput.ScatterParms.GraphicsInitType = 1
                     ' For a plot entry, V(0) holds the form's settings as one string. InString
                     ' loads it here and is read back after the dialog to store the edits.
                     ScatterPlotForm1.PlotInput.InString = CStr(PanelObjects(Index).V(0))
@@ -38,10 +38,10 @@ Partial Public NotInheritable Class PanelFrm
                     ' Dispose after End Try still runs.
                     Try
                         With PanelObjects(Index)
-                            ScatterPlotFrm1.PlotInput.SPL.PlotSubType = .PlotSubType
-                            ScatterPlotFrm1.PlotInput.SPL.ShowRadiusPct = .ShowRadiusPct
-                            ScatterPlotFrm1.PlotInput.SPL.ShowAlpha = .ShowAlpha
-                            ScatterPlotFrm1.PlotInput.SPL.ShowNoInt = .ShowNoInt
+                            ScatterPlotFrm1.PlotInput.ScatterParms.PlotSubType = .PlotSubType
+                            ScatterPlotFrm1.PlotInput.ScatterParms.ShowRadiusPct = .ShowRadiusPct
+                            ScatterPlotFrm1.PlotInput.ScatterParms.ShowAlpha = .ShowAlpha
+                            ScatterPlotFrm1.PlotInput.ScatterParms.ShowNoInt = .ShowNoInt
                             ' EditPlotDuringRunIndex indexes both PanelObjects and Checkbox1 for
                             ' the linked "edit during run" checkbox, and 0 or below means no link.
                             ' IsSelectionActive is global, so it is recomputed on every click
@@ -71,7 +71,7 @@ Partial Public NotInheritable Class PanelFrm
                 Case Enums._FormType.ScatterPlotErrorFrm
                     Cursor.Current = Cursors.WaitCursor
                     Dim ScatterPlotErrorForm1 As ScatterPlotErrorFrm = ScatterPlotErrorFrm
-                    ScatterPlotErrorForm1.ScatterPlotIn.SPL.GraphicsInitType = 1
+                    ScatterPlotErrorForm1.ScatterPlotIn.ScatterParms.GraphicsInitType = 1
                     ScatterPlotErrorForm1.ScatterPlotIn.InString = CStr(PanelObjects(Index).V(0))
                     Try
                         With PanelObjects(Index)
@@ -79,24 +79,24 @@ Partial Public NotInheritable Class PanelFrm
                             ' Entries 23, 20 and 22 are read by fixed position, so moving panel
                             ' entries changes what these fields receive.
                             If ProcIdNum = Enums._ProcId.ScatterPlotError Then
-                                ScatterPlotErrorFrm.ScatterPlotIn.SPL.ProcDataInputType = PanelObjects(23).V(0)
+                                ScatterPlotErrorFrm.ScatterPlotIn.ScatterParms.ProcDataInputType = PanelObjects(23).V(0)
                             ElseIf ProcIdNum = Enums._ProcId.ScatterPlotErrorOneRespMultXY Then
                                 ' The multi-XY procedure uses input type 4, with the Y and X error
                                 ' types taken from panel entries 20 and 22.
-                                ScatterPlotErrorFrm.ScatterPlotIn.SPL.ProcDataInputType = 4
-                                ScatterPlotErrorFrm.ScatterPlotIn.SPL.YErrorInputType = PanelObjects(20).V(0)
-                                ScatterPlotErrorFrm.ScatterPlotIn.SPL.XErrorInputType = PanelObjects(22).V(0)
+                                ScatterPlotErrorFrm.ScatterPlotIn.ScatterParms.ProcDataInputType = 4
+                                ScatterPlotErrorFrm.ScatterPlotIn.ScatterParms.YErrorInputType = PanelObjects(20).V(0)
+                                ScatterPlotErrorFrm.ScatterPlotIn.ScatterParms.XErrorInputType = PanelObjects(22).V(0)
                             Else
                                 ' Every other procedure uses input type 4 with both error types
                                 ' fixed at 1.
-                                ScatterPlotErrorFrm.ScatterPlotIn.SPL.ProcDataInputType = 4  'Plot Multiple or Overlay Datasets
-                                ScatterPlotErrorFrm.ScatterPlotIn.SPL.YErrorInputType = 1
-                                ScatterPlotErrorFrm.ScatterPlotIn.SPL.XErrorInputType = 1
+                                ScatterPlotErrorFrm.ScatterPlotIn.ScatterParms.ProcDataInputType = 4  'Plot Multiple or Overlay Datasets
+                                ScatterPlotErrorFrm.ScatterPlotIn.ScatterParms.YErrorInputType = 1
+                                ScatterPlotErrorFrm.ScatterPlotIn.ScatterParms.XErrorInputType = 1
                             End If
-                            ScatterPlotErrorFrm.ScatterPlotIn.SPL.PlotSubType = .PlotSubType
-                            ScatterPlotErrorFrm.ScatterPlotIn.SPL.ShowRadiusPct = .ShowRadiusPct
-                            ScatterPlotErrorFrm.ScatterPlotIn.SPL.ShowAlpha = .ShowAlpha
-                            ScatterPlotErrorFrm.ScatterPlotIn.SPL.ShowNoInt = .ShowNoInt
+                            ScatterPlotErrorFrm.ScatterPlotIn.ScatterParms.PlotSubType = .PlotSubType
+                            ScatterPlotErrorFrm.ScatterPlotIn.ScatterParms.ShowRadiusPct = .ShowRadiusPct
+                            ScatterPlotErrorFrm.ScatterPlotIn.ScatterParms.ShowAlpha = .ShowAlpha
+                            ScatterPlotErrorFrm.ScatterPlotIn.ScatterParms.ShowNoInt = .ShowNoInt
                             GlobalSettings.IsSelectionActive = ((PanelObjects(Index).EditPlotDuringRunIndex) > 0)
                             If GlobalSettings.IsSelectionActive Then GlobalSettings.IsPrinting = CType(PanelObjects(.EditPlotDuringRunIndex).V(0), Boolean) Else GlobalSettings.IsSelectionActive = False
                             ScatterPlotErrorFrm.ShowDialog()
@@ -131,14 +131,14 @@ Partial Public NotInheritable Class PanelFrm
                 ' ScatterPlotFrm case above.
                 Case Enums._FormType.ScatterPlotFrm2
                     Cursor.Current = Cursors.WaitCursor
-                    ScatterPlotFrm1.PlotInput.SPL.GraphicsInitType = 1
+                    ScatterPlotFrm1.PlotInput.ScatterParms.GraphicsInitType = 1
                     ScatterPlotFrm1.PlotInput.InString = CStr(PanelObjects(Index).V(0))
                     Try
                         With PanelObjects(Index)
-                            ScatterPlotFrm1.PlotInput.SPL.PlotSubType = .PlotSubType
-                            ScatterPlotFrm1.PlotInput.SPL.ShowRadiusPct = .ShowRadiusPct
-                            ScatterPlotFrm1.PlotInput.SPL.ShowAlpha = .ShowAlpha
-                            ScatterPlotFrm1.PlotInput.SPL.ShowNoInt = .ShowNoInt
+                            ScatterPlotFrm1.PlotInput.ScatterParms.PlotSubType = .PlotSubType
+                            ScatterPlotFrm1.PlotInput.ScatterParms.ShowRadiusPct = .ShowRadiusPct
+                            ScatterPlotFrm1.PlotInput.ScatterParms.ShowAlpha = .ShowAlpha
+                            ScatterPlotFrm1.PlotInput.ScatterParms.ShowNoInt = .ShowNoInt
                             GlobalSettings.IsSelectionActive = (.EditPlotDuringRunIndex > 0)
                             If GlobalSettings.IsSelectionActive Then GlobalSettings.IsPrinting = CType(PanelObjects(.EditPlotDuringRunIndex).V(0), Boolean)
                             ScatterPlotFrm1.ShowDialog()
@@ -522,8 +522,8 @@ Partial Public NotInheritable Class PanelFrm
                     ' on the next line.
                     HistogramFrm.PlotMode = 1
                     Dim HistForm1 As HistogramFrm = HistogramFrm
-                    HistForm1.ScatterPlot.SPL.PlotSubType = PanelObjects(Index).PlotSubType
-                    HistForm1.ScatterPlot.SPL.GraphicsInitType = 1
+                    HistForm1.ScatterPlot.ScatterParms.PlotSubType = PanelObjects(Index).PlotSubType
+                    HistForm1.ScatterPlot.ScatterParms.GraphicsInitType = 1
                     HistForm1.ScatterPlot.InString = CStr(PanelObjects(Index).V(0))
                     Try
                         GlobalSettings.IsSelectionActive = ((PanelObjects(Index).EditPlotDuringRunIndex > 0))

@@ -106,32 +106,32 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
                 btn = GetSplitButton02()
                 ' The wall buttons edit Wall(n).Fill and pass no AddEnds argument, unlike the line
                 ' and frame buttons.
-                AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(79018), btn, Plot.Wall(0).Fill, _formType)
+                AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(79018), btn, Plot.Wall(0).LineGroups, _formType)
                 SetSplitButton033(CType(btn, RenlevoControls.SplitButton))
             Case GetSplitButton94().Name
                 ActiveItemId = 351
                 btn = GetSplitButton94()
-                AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(79075), btn, Plot.Wall(1).Fill, _formType)
+                AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(79075), btn, Plot.Wall(1).LineGroups, _formType)
                 SetSplitButton95(CType(btn, RenlevoControls.SplitButton))
             Case GetSplitButton70().Name
                 ActiveItemId = 352
                 btn = GetSplitButton70()
-                AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(79134), btn, Plot.Wall(2).Fill, _formType)
+                AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(79134), btn, Plot.Wall(2).LineGroups, _formType)
                 SetSplitButton71(CType(btn, RenlevoControls.SplitButton))
             Case GetSplitButton54().Name
                 ActiveItemId = 353
                 btn = GetSplitButton54()
-                AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(79183), btn, Plot.Wall(3).Fill, _formType)
+                AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(79183), btn, Plot.Wall(3).LineGroups, _formType)
                 SetSplitButton55(CType(btn, RenlevoControls.SplitButton))
             Case GetSplitButton26().Name
                 ActiveItemId = 354
                 btn = GetSplitButton26()
-                AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(79236), btn, Plot.Wall(4).Fill, _formType)
+                AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(79236), btn, Plot.Wall(4).LineGroups, _formType)
                 SetSplitButton27(CType(btn, RenlevoControls.SplitButton))
             Case GetSplitButton42().Name
                 ActiveItemId = 355
                 btn = GetSplitButton42()
-                AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(79295), btn, Plot.Wall(5).Fill, _formType)
+                AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(79295), btn, Plot.Wall(5).LineGroups, _formType)
                 SetSplitButton43(CType(btn, RenlevoControls.SplitButton))
         End Select
         ' Runs after every click, including one whose name matched no Case, which redraws with no

@@ -138,27 +138,27 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 				SetSplitButton23(button)
 			Case GetSplitButton02().Name
 				button = GetSplitButton02()
-				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Wall(0).Line)
+				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Wall(0).LineGroups)
 				SetSplitButton033(button)
 			Case GetSplitButton94().Name
 				button = GetSplitButton94()
-				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Wall(1).Line)
+				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Wall(1).LineGroups)
 				SetSplitButton95(button)
 			Case GetSplitButton70().Name
 				button = GetSplitButton70()
-				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Wall(2).Line)
+				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Wall(2).LineGroups)
 				SetSplitButton71(button)
 			Case GetSplitButton54().Name
 				button = GetSplitButton54()
-				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Wall(3).Line)
+				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Wall(3).LineGroups)
 				SetSplitButton55(button)
 			Case GetSplitButton26().Name
 				button = GetSplitButton26()
-				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Wall(4).Line)
+				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Wall(4).LineGroups)
 				SetSplitButton27(button)
 			Case GetSplitButton42().Name
 				button = GetSplitButton42()
-				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Wall(5).Line)
+				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Wall(5).LineGroups)
 				SetSplitButton43(button)
 		End Select
 		' Redraws once after any branch, even when no name matched.

@@ -151,7 +151,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                     ' Input type 4 stores the index as is. Any other type remaps the list order,
                     ' so index 1 stores 3 and index 6 stores 2. An index outside 0 to 6 leaves the
                     ' stored value unchanged.
-                    Select Case ScatterPlotIn.SPL.ProcDataInputType
+                    Select Case ScatterPlotIn.ScatterParms.ProcDataInputType
                         Case 4
                             _scatterPlot.Legend.GLabSymDisplayType = CType(GetComboBoxControl52(), ComboBox).SelectedIndex
                         Case Else
@@ -220,8 +220,8 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
         Cursor.Current = Cursors.WaitCursor
         ' Order matters here: apply the sub-type, rescale the axes, relabel, and only then refill
         ' the controls so they show the recomputed settings.
-        _scatterPlot.ApplyPlotSubType(ScatterPlotIn.SPL.PlotSubType)
-        AxisHelper.ReScalePlot(_scatterPlot.Axis, ScatterPlotIn.SPL.Labels)
+        _scatterPlot.ApplyPlotSubType(ScatterPlotIn.ScatterParms.PlotSubType)
+        AxisHelper.ReScalePlot(_scatterPlot.Axis, ScatterPlotIn.ScatterParms.Labels)
         ApplyPlotSubTypeLabels()
         ' Suppresses the layout rebuilds in ComboSelectionChanged while the controls are being
         ' set.
@@ -249,7 +249,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                 Stream = New StreamReader(.FileName)
                 Text = Stream.ReadToEnd
 
-                _scatterPlot.PlotSubType = ScatterPlotIn.SPL.PlotSubType    'needed in case save & loaded from different series plot window (line vs bar)
+                _scatterPlot.PlotSubType = ScatterPlotIn.ScatterParms.PlotSubType    'needed in case save & loaded from different series plot window (line vs bar)
                 ' Settings are loaded from the text read above, so the form is refilled only after
                 ' the new values are in _scatterPlot.
                 _scatterPlot.LoadSettings(FormatTextConverter.StringToStream(Text))

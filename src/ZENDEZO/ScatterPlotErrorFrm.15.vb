@@ -72,7 +72,7 @@ Namespace ZENDEZO
 
       BindCheckBox(CheckBox113, PanelSlot10, _scatterPlot.Labs.Title1(2).Active)
       ' Plot subtype 30 uses a different item list for the two combos that take titleItems1.
-      If ScatterPlotIn.SPL.PlotSubType = 30 Then
+      If ScatterPlotIn.ScatterParms.PlotSubType = 30 Then
         titleItems1 = StringTable.ReadString(353229)
       Else
         titleItems1 = StringTable.ReadString(353839)
@@ -251,7 +251,7 @@ Namespace ZENDEZO
 
       ' Input type 4 hides the raw-data symbol controls. Only the other types bind those controls
       ' and the two centre-type combos, retag CheckBox01Alt and Check9, and relabel the headings.
-      If ScatterPlotIn.SPL.ProcDataInputType = 4 Then
+      If ScatterPlotIn.ScatterParms.ProcDataInputType = 4 Then
         Panel05Alt.Visible = False
         Check01.Visible = False
         Button012Alt.Visible = False
@@ -280,7 +280,7 @@ Namespace ZENDEZO
       BindComboBoxIndex(Combo01, StringTable.ReadString(355961), _scatterPlot.YErrBar.Direction)
       ' Input type 4 hides the Y detail combos and their labels. Only the other types bind them
       ' and apply the Y layout with ApplyErrorBarLayout(0).
-      If ScatterPlotIn.SPL.ProcDataInputType = 4 Then
+      If ScatterPlotIn.ScatterParms.ProcDataInputType = 4 Then
         Combo06.Visible = False
         Combo15.Visible = False
         Combo07.Visible = False
@@ -307,7 +307,7 @@ Namespace ZENDEZO
       BindButtonClick(Button34)
       BindComboBoxIndex(Combo9, StringTable.ReadString(355986), _scatterPlot.XErrBar.Direction)
       ' Same rule for the X error bars, which use index 1 for ApplyErrorBarLayout.
-      If ScatterPlotIn.SPL.ProcDataInputType = 4 Then
+      If ScatterPlotIn.ScatterParms.ProcDataInputType = 4 Then
         Combo03.Visible = False
         Combo16.Visible = False
         Combo04.Visible = False
@@ -333,7 +333,7 @@ Namespace ZENDEZO
       ' Because the next test is an ElseIf, at most one block is hidden here. Type 4 with both
       ' error inputs 0 hides only the Y block, and that case is finished below by hiding
       ' Panel012Alt.
-      If ScatterPlotIn.SPL.ProcDataInputType = 3 Or ScatterPlotIn.SPL.ProcDataInputType = 4 And ScatterPlotIn.SPL.YErrorInputType = 0 Then
+      If ScatterPlotIn.ScatterParms.ProcDataInputType = 3 Or ScatterPlotIn.ScatterParms.ProcDataInputType = 4 And ScatterPlotIn.ScatterParms.YErrorInputType = 0 Then
         Check2.Visible = False
         Panel022Alt.Visible = False
         Label082.Visible = False
@@ -346,7 +346,7 @@ Namespace ZENDEZO
         Check3.Top = Check2.Top
         Label092.Left = Label082.Left
         Combo09.Left = Combo08.Left
-      ElseIf ScatterPlotIn.SPL.ProcDataInputType = 2 Or ScatterPlotIn.SPL.ProcDataInputType = 4 And ScatterPlotIn.SPL.XErrorInputType = 0 Then
+      ElseIf ScatterPlotIn.ScatterParms.ProcDataInputType = 2 Or ScatterPlotIn.ScatterParms.ProcDataInputType = 4 And ScatterPlotIn.ScatterParms.XErrorInputType = 0 Then
         Check3.Visible = False
         Panel032Alt.Visible = False
         Label092.Visible = False
@@ -354,7 +354,7 @@ Namespace ZENDEZO
         Combo10.Visible = False
       End If
 
-      If ScatterPlotIn.SPL.ProcDataInputType = 4 Then
+      If ScatterPlotIn.ScatterParms.ProcDataInputType = 4 Then
         ' The vertical gap to close after the multiplier, type, level and percentile rows were
         ' hidden for type 4. For example, Label012 at Top 120 and Label062 at 90 gives shift 30,
         ' so every row below moves up 30 pixels.
@@ -379,7 +379,7 @@ Namespace ZENDEZO
         End If
         ' Both error inputs are 0, so neither error-bar block has anything to show and the whole
         ' panel is hidden.
-        If ScatterPlotIn.SPL.YErrorInputType = 0 And ScatterPlotIn.SPL.XErrorInputType = 0 Then
+        If ScatterPlotIn.ScatterParms.YErrorInputType = 0 And ScatterPlotIn.ScatterParms.XErrorInputType = 0 Then
           Panel012Alt.Visible = False
         End If
       End If
@@ -563,7 +563,7 @@ Namespace ZENDEZO
       vertSpacingItems = StringTable.ReadString(60730)
       ' The symbol display list has a separate variant for input type 4, matching the index
       ' remapping further down.
-      Select Case ScatterPlotIn.SPL.ProcDataInputType
+      Select Case ScatterPlotIn.ScatterParms.ProcDataInputType
         Case 4
           symDisplayItems = StringTable.ReadString(60753)
         Case Else
@@ -587,7 +587,7 @@ Namespace ZENDEZO
       ' Input type 4 rewrites the stored GLabSymDisplayType itself, not just the shown index. 3
       ' and 5 become 0, and 4 and 6 become 1. Values 0, 1 and 2 are left as they are and then used
       ' directly as the combo index.
-      If ScatterPlotIn.SPL.ProcDataInputType = 4 Then
+      If ScatterPlotIn.ScatterParms.ProcDataInputType = 4 Then
         Select Case _scatterPlot.Legend.GLabSymDisplayType
           Case 3, 5
             _scatterPlot.Legend.GLabSymDisplayType = 0

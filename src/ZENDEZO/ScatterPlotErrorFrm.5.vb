@@ -41,7 +41,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
     ''' survives this call.
     ''' </summary>
     Private Sub ApplyPlotSubTypeLabels()
-        Select Case ScatterPlotIn.SPL.PlotSubType
+        Select Case ScatterPlotIn.ScatterParms.PlotSubType
             Case 3
                 _notesText = "ScatterPlot with All Y Error Bars"
                 _titleText = "ScatterPlot with All X Errors"

@@ -644,9 +644,9 @@ Namespace ZENDEZO
             End Select
             ' Subtype 22 gets InitializeControls3, subtypes 34 and 35 get AlignControlTops, and
             ' every other subtype gets neither. Both run after all bindings above.
-            If PlotInput.SPL.PlotSubType = 22 Then
+            If PlotInput.ScatterParms.PlotSubType = 22 Then
                 InitializeControls3()
-            ElseIf PlotInput.SPL.PlotSubType = 34 Or PlotInput.SPL.PlotSubType = 35 Then
+            ElseIf PlotInput.ScatterParms.PlotSubType = 34 Or PlotInput.ScatterParms.PlotSubType = 35 Then
                 AlignControlTops()
             End If
             ' These run last, so the axis-scale steps and UpdateAxisControls see every control

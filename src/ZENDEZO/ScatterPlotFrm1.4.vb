@@ -42,7 +42,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
     Private Sub ApplyPlotSubTypeTexts()
         ' Each value appears in only one Case, so reordering the branches does not change the
         ' result.
-        Select Case PlotInput.SPL.PlotSubType
+        Select Case PlotInput.ScatterParms.PlotSubType
             Case 3
                 _stringFieldC = A.ResourceStrings.ReadString(46208)
                 _stringFieldD = A.ResourceStrings.ReadString(46311)

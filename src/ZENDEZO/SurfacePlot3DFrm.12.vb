@@ -118,36 +118,36 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
             ElseIf S = GetSplitButton08().Name Then
                 LineControl = GetSplitButton08()
                 ' The six wall frames, Wall(0) to Wall(5), each have their own button.
-                Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.Wall(0).Frame)
+                Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.Wall(0).LineGroups)
                 Call SetSplitButton08(LineControl)
 
 
             ElseIf S = GetSplitButton06().Name Then
                 LineControl = GetSplitButton06()
-                Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.Wall(1).Frame)
+                Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.Wall(1).LineGroups)
                 Call SetSplitButton06(LineControl)
 
 
             ElseIf S = GetSplitButton04().Name Then
                 LineControl = GetSplitButton04()
-                Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.Wall(2).Frame)
+                Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.Wall(2).LineGroups)
                 Call SetSplitButton04(LineControl)
 
             ElseIf S = GetSplitButton02().Name Then
                 LineControl = GetSplitButton02()
-                Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.Wall(3).Frame)
+                Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.Wall(3).LineGroups)
                 Call SetSplitButton02(LineControl)
 
 
             ElseIf S = GetSplitButton10().Name Then
                 LineControl = GetSplitButton10()
-                Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.Wall(4).Frame)
+                Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.Wall(4).LineGroups)
                 Call SetSplitButton10(LineControl)
 
 
             ElseIf S = GetSplitButton12().Name Then
                 LineControl = GetSplitButton12()
-                Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.Wall(5).Frame)
+                Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.Wall(5).LineGroups)
                 Call SetSplitButton12(LineControl)
 
 

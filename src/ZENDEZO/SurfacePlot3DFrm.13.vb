@@ -115,32 +115,32 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 			CurrentItemId = 350
 			styleButton = GetSplitButton08()
 			' Wall borders pass no AddEnds value, unlike the axis, grid, frame and legend entries.
-			AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(79018), styleButton, SurfacePlot.Wall(0).Border, FormType)
+			AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(79018), styleButton, SurfacePlot.Wall(0).LineGroups, FormType)
 			SetSplitButton08(DirectCast(styleButton, SplitButton))
 		ElseIf name = GetSplitButton06().Name Then
 			CurrentItemId = 351
 			styleButton = GetSplitButton06()
-			AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(79075), styleButton, SurfacePlot.Wall(1).Border, FormType)
+			AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(79075), styleButton, SurfacePlot.Wall(1).LineGroups, FormType)
 			SetSplitButton06(DirectCast(styleButton, SplitButton))
 		ElseIf name = GetSplitButton04().Name Then
 			CurrentItemId = 352
 			styleButton = GetSplitButton04()
-			AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(79134), styleButton, SurfacePlot.Wall(2).Border, FormType)
+			AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(79134), styleButton, SurfacePlot.Wall(2).LineGroups, FormType)
 			SetSplitButton04(DirectCast(styleButton, SplitButton))
 		ElseIf name = GetSplitButton02().Name Then
 			CurrentItemId = 353
 			styleButton = GetSplitButton02()
-			AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(79183), styleButton, SurfacePlot.Wall(3).Border, FormType)
+			AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(79183), styleButton, SurfacePlot.Wall(3).LineGroups, FormType)
 			SetSplitButton02(DirectCast(styleButton, SplitButton))
 		ElseIf name = GetSplitButton10().Name Then
 			CurrentItemId = 354
 			styleButton = GetSplitButton10()
-			AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(79236), styleButton, SurfacePlot.Wall(4).Border, FormType)
+			AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(79236), styleButton, SurfacePlot.Wall(4).LineGroups, FormType)
 			SetSplitButton10(DirectCast(styleButton, SplitButton))
 		ElseIf name = GetSplitButton12().Name Then
 			CurrentItemId = 355
 			styleButton = GetSplitButton12()
-			AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(79295), styleButton, SurfacePlot.Wall(5).Border, FormType)
+			AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(79295), styleButton, SurfacePlot.Wall(5).LineGroups, FormType)
 			SetSplitButton13(DirectCast(styleButton, SplitButton))
 		End If
 

@@ -38,22 +38,22 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         ElseIf CurButton = btnXZWallEdge.Name Then               'Wall Line Color drop down
             ' The six walls follow this order: 0 to 2 are the front XZ, YZ and XY edges, and 3 to
             ' 5 are the rear XZ, YZ and XY edges. The same order is used in ColorButtonClick.
-            PlotRenderer3.RenderColorButton(StylePos, btnXZWallEdge, SurfacePlot.Wall(0).Line.Fill.SolidColor)
+            PlotRenderer3.RenderColorButton(StylePos, btnXZWallEdge, SurfacePlot.Wall(0).FillFormat.Fill.SolidColor)
 
         ElseIf CurButton = btnYZWallEdge.Name Then               'Wall Line Color drop down
-            PlotRenderer3.RenderColorButton(StylePos, btnYZWallEdge, SurfacePlot.Wall(1).Line.Fill.SolidColor)
+            PlotRenderer3.RenderColorButton(StylePos, btnYZWallEdge, SurfacePlot.Wall(1).FillFormat.Fill.SolidColor)
 
         ElseIf CurButton = btnXYWallEdge.Name Then               'Wall Line Color drop down
-            PlotRenderer3.RenderColorButton(StylePos, btnXYWallEdge, SurfacePlot.Wall(2).Line.Fill.SolidColor)
+            PlotRenderer3.RenderColorButton(StylePos, btnXYWallEdge, SurfacePlot.Wall(2).FillFormat.Fill.SolidColor)
 
         ElseIf CurButton = btnRearXZWall.Name Then               'Wall Line Color drop down
-            PlotRenderer3.RenderColorButton(StylePos, btnRearXZWall, SurfacePlot.Wall(3).Line.Fill.SolidColor)
+            PlotRenderer3.RenderColorButton(StylePos, btnRearXZWall, SurfacePlot.Wall(3).FillFormat.Fill.SolidColor)
 
         ElseIf CurButton = btnRearYZWall.Name Then               'Wall Line Color drop down
-            PlotRenderer3.RenderColorButton(StylePos, btnRearYZWall, SurfacePlot.Wall(4).Line.Fill.SolidColor)
+            PlotRenderer3.RenderColorButton(StylePos, btnRearYZWall, SurfacePlot.Wall(4).FillFormat.Fill.SolidColor)
 
         ElseIf CurButton = btnRearXYWall.Name Then               'Wall Line Color drop down
-            PlotRenderer3.RenderColorButton(StylePos, btnRearXYWall, SurfacePlot.Wall(5).Line.Fill.SolidColor)
+            PlotRenderer3.RenderColorButton(StylePos, btnRearXYWall, SurfacePlot.Wall(5).FillFormat.Fill.SolidColor)
 
         ElseIf CurButton = btnSymbolLightColor.Name Then         'Symbol Edge, Light Symbol
             PlotRenderer3.RenderColorButton(StylePos, btnSymbolLightColor, SurfacePlot.CustomLightColor.SolidColor)
@@ -104,27 +104,27 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 
         ElseIf CurButton = btnXZWallEdge.Name Then               'Wall Line Color drop down
             CurrentItemId = 70
-            PlotRenderer3.EditColor(btnXZWallEdge, SurfacePlot.Wall(0).Line.Fill.SolidColor, FormType)
+            PlotRenderer3.EditColor(btnXZWallEdge, SurfacePlot.Wall(0).FillFormat.Fill.SolidColor, FormType)
 
         ElseIf CurButton = btnYZWallEdge.Name Then               'Wall Line Color drop down
             CurrentItemId = 71
-            PlotRenderer3.EditColor(btnYZWallEdge, SurfacePlot.Wall(1).Line.Fill.SolidColor, FormType)
+            PlotRenderer3.EditColor(btnYZWallEdge, SurfacePlot.Wall(1).FillFormat.Fill.SolidColor, FormType)
 
         ElseIf CurButton = btnXYWallEdge.Name Then               'Wall Line Color drop down
             CurrentItemId = 72
-            PlotRenderer3.EditColor(btnXYWallEdge, SurfacePlot.Wall(2).Line.Fill.SolidColor, FormType)
+            PlotRenderer3.EditColor(btnXYWallEdge, SurfacePlot.Wall(2).FillFormat.Fill.SolidColor, FormType)
 
         ElseIf CurButton = btnRearXZWall.Name Then               'Wall Line Color drop down
             CurrentItemId = 73
-            PlotRenderer3.EditColor(btnRearXZWall, SurfacePlot.Wall(3).Line.Fill.SolidColor, FormType)
+            PlotRenderer3.EditColor(btnRearXZWall, SurfacePlot.Wall(3).FillFormat.Fill.SolidColor, FormType)
 
         ElseIf CurButton = btnRearYZWall.Name Then               'Wall Line Color drop down
             CurrentItemId = 74
-            PlotRenderer3.EditColor(btnRearYZWall, SurfacePlot.Wall(4).Line.Fill.SolidColor, FormType)
+            PlotRenderer3.EditColor(btnRearYZWall, SurfacePlot.Wall(4).FillFormat.Fill.SolidColor, FormType)
 
         ElseIf CurButton = btnRearXYWall.Name Then               'Wall Line Color drop down
             CurrentItemId = 75
-            PlotRenderer3.EditColor(btnRearXYWall, SurfacePlot.Wall(5).Line.Fill.SolidColor, FormType)
+            PlotRenderer3.EditColor(btnRearXYWall, SurfacePlot.Wall(5).FillFormat.Fill.SolidColor, FormType)
 
         ElseIf CurButton = btnSymbolLightColor.Name Then         'Symbol Edge, Light Symbol
             CurrentItemId = 76
