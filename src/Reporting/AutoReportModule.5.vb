@@ -131,39 +131,39 @@ Partial Module AutoReportModule
             'In that case writing is going to be executed faster than usual.
             With GlobalSettings.LastOutputForm.textControl1.Selection
                 'Turning on or off the bold feature on selection accordingly. (e.Bold gets 1 or 0)
-                If textStyle.FontInfo.Bold <> GlobalSettings.SheetCount Then
+                If textStyle.Font.Bold <> GlobalSettings.SheetCount Then
                     ' SheetCount, SelectedSheetIndex, HighlightColor, HighlightColorName and
                     ' HighlightIndex hold the formatting last applied to the selection. Only
                     ' values that differ are set again. Any other code that changes the
                     ' selection's formatting must update these or clear IsHighlighted, or the next
                     ' run may keep the wrong format.
-                    .Bold = (textStyle.FontInfo.Bold)
-                    GlobalSettings.SheetCount = textStyle.FontInfo.Bold
+                    .Bold = (textStyle.Font.Bold)
+                    GlobalSettings.SheetCount = textStyle.Font.Bold
                 End If
                 'Turning on or off the italic feature on selection accordingly. (e.Bold gets 1 or 0)
-                If textStyle.FontInfo.Italics <> GlobalSettings.SelectedSheetIndex Then
-                    .Italic = (textStyle.FontInfo.Italics)
-                    GlobalSettings.SelectedSheetIndex = textStyle.FontInfo.Italics
+                If textStyle.Font.Italics <> GlobalSettings.SelectedSheetIndex Then
+                    .Italic = (textStyle.Font.Italics)
+                    GlobalSettings.SelectedSheetIndex = textStyle.Font.Italics
                 End If
                 'In case your new text and old text have different colors we have the following statement.
                 'It just sets the color of the new text to the color we have in e.FontColor
-                If textStyle.FontColor <> GlobalSettings.HighlightColor Then
-                    .ForeColor = textStyle.FontColor
-                    GlobalSettings.HighlightColor = textStyle.FontColor
+                If textStyle.Color <> GlobalSettings.HighlightColor Then
+                    .ForeColor = textStyle.Color
+                    GlobalSettings.HighlightColor = textStyle.Color
                 End If
                 'In case your new text and old text have different fonts we can set the font of your new text
                 'with the following statement. It applies the font name at .FontName to the new text.
-                If textStyle.FontInfo.FontName <> GlobalSettings.HighlightColorName Then
-                    .FontName = textStyle.FontInfo.FontName
-                    GlobalSettings.HighlightColorName = textStyle.FontInfo.FontName
+                If textStyle.Font.FontName <> GlobalSettings.HighlightColorName Then
+                    .FontName = textStyle.Font.FontName
+                    GlobalSettings.HighlightColorName = textStyle.Font.FontName
                 End If
                 'In case your new text and old text have different font sizes we have the following statement.
                 'It sets the fontsize of your new text to the one we have at .FontSize
-                If textStyle.FontInfo.Size <> GlobalSettings.HighlightIndex Then
+                If textStyle.Font.Size <> GlobalSettings.HighlightIndex Then
                     ' Selection.FontSize is in twips, so points are multiplied by 20 (10 pt gives
                     ' 200). The cache keeps points, so comparisons stay in points.
-                    .FontSize = textStyle.FontInfo.Size * 20
-                    GlobalSettings.HighlightIndex = textStyle.FontInfo.Size
+                    .FontSize = textStyle.Font.Size * 20
+                    GlobalSettings.HighlightIndex = textStyle.Font.Size
                 End If
                 'In the end we insert our new text in HRE output window
                 .Text = text
@@ -174,16 +174,16 @@ Partial Module AutoReportModule
             With GlobalSettings.LastOutputForm.textControl1.Selection
                 ' The first write sets every attribute without checking, so the caches start out
                 ' matching the selection.
-                .Bold = textStyle.FontInfo.Bold 'setting bold feature
-                GlobalSettings.SheetCount = textStyle.FontInfo.Bold
-                .Italic = textStyle.FontInfo.Italics 'setting italic feature
-                GlobalSettings.SelectedSheetIndex = textStyle.FontInfo.Italics
-                .ForeColor = textStyle.FontColor 'setting foreground color for text
-                GlobalSettings.HighlightColor = textStyle.FontColor
-                .FontName = textStyle.FontInfo.FontName ' setting font name for text
-                GlobalSettings.HighlightColorName = textStyle.FontInfo.FontName
-                .FontSize = textStyle.FontInfo.Size * 20 'setting size for text
-                GlobalSettings.HighlightIndex = textStyle.FontInfo.Size
+                .Bold = textStyle.Font.Bold 'setting bold feature
+                GlobalSettings.SheetCount = textStyle.Font.Bold
+                .Italic = textStyle.Font.Italics 'setting italic feature
+                GlobalSettings.SelectedSheetIndex = textStyle.Font.Italics
+                .ForeColor = textStyle.Color 'setting foreground color for text
+                GlobalSettings.HighlightColor = textStyle.Color
+                .FontName = textStyle.Font.FontName ' setting font name for text
+                GlobalSettings.HighlightColorName = textStyle.Font.FontName
+                .FontSize = textStyle.Font.Size * 20 'setting size for text
+                GlobalSettings.HighlightIndex = textStyle.Font.Size
                 .Text = text 'writing text in HRE output window
             End With
             ' From here on, calls take the faster path that compares against the caches.
@@ -213,40 +213,40 @@ Partial Module AutoReportModule
             'In that case writing is going to be executed faster than usual.
             With GlobalSettings.LastOutputForm.textControl1.Selection
                 'Turning on or off the bold feature on selection accordingly. (e.Bold gets 1 or 0)
-                If textStyle.FontInfo.Bold <> GlobalSettings.SheetCount Then
-                    .Bold = (textStyle.FontInfo.Bold)
-                    GlobalSettings.SheetCount = textStyle.FontInfo.Bold
+                If textStyle.Font.Bold <> GlobalSettings.SheetCount Then
+                    .Bold = (textStyle.Font.Bold)
+                    GlobalSettings.SheetCount = textStyle.Font.Bold
                 End If
                 'Turning on or off the italic feature on selection accordingly. (e.Bold gets 1 or 0)
-                If textStyle.FontInfo.Italics <> GlobalSettings.SelectedSheetIndex Then
-                    .Italic = (textStyle.FontInfo.Italics)
-                    GlobalSettings.SelectedSheetIndex = textStyle.FontInfo.Italics
+                If textStyle.Font.Italics <> GlobalSettings.SelectedSheetIndex Then
+                    .Italic = (textStyle.Font.Italics)
+                    GlobalSettings.SelectedSheetIndex = textStyle.Font.Italics
                 End If
                 'Turning on or off the underlined feature on selection accordingly. (e.Bold gets 1 or 0)
-                If textStyle.FontInfo.Underline <> GlobalSettings.ActiveSheetIndex Then
+                If textStyle.Font.Underline <> GlobalSettings.ActiveSheetIndex Then
                     ' -1 (True in Visual Basic) selects the first underline style and any other
                     ' value the second. AppendFormattedText never sets Underline, so the style set
                     ' here stays on for later text until this method changes it.
-                    .Underline = If(textStyle.FontInfo.Underline = -1, CType(16912, TXTextControl.FontUnderlineStyle), CType(20992, TXTextControl.FontUnderlineStyle))
-                    GlobalSettings.ActiveSheetIndex = textStyle.FontInfo.Underline
+                    .Underline = If(textStyle.Font.Underline = -1, CType(16912, TXTextControl.FontUnderlineStyle), CType(20992, TXTextControl.FontUnderlineStyle))
+                    GlobalSettings.ActiveSheetIndex = textStyle.Font.Underline
                 End If
                 'In case your new text and old text have different colors we have the following statement.
                 'It just sets the color of the new text to the color we have in e.FontColor
-                If textStyle.FontColor <> GlobalSettings.HighlightColor Then
-                    .ForeColor = textStyle.FontColor
-                    GlobalSettings.HighlightColor = textStyle.FontColor
+                If textStyle.Color <> GlobalSettings.HighlightColor Then
+                    .ForeColor = textStyle.Color
+                    GlobalSettings.HighlightColor = textStyle.Color
                 End If
                 'In case your new text and old text have different fonts we can set the font of your new text
                 'with the following statement. It applies the font name at .FontName to the new text.
-                If textStyle.FontInfo.FontName <> GlobalSettings.HighlightColorName Then
-                    .FontName = textStyle.FontInfo.FontName
-                    GlobalSettings.HighlightColorName = textStyle.FontInfo.FontName
+                If textStyle.Font.FontName <> GlobalSettings.HighlightColorName Then
+                    .FontName = textStyle.Font.FontName
+                    GlobalSettings.HighlightColorName = textStyle.Font.FontName
                 End If
                 'In case your new text and old text have different font sizes we have the following statement.
                 'It sets the fontsize of your new text to the one we have at .FontSize
-                If textStyle.FontInfo.Size <> GlobalSettings.HighlightIndex Then
-                    .FontSize = textStyle.FontInfo.Size * 20
-                    GlobalSettings.HighlightIndex = textStyle.FontInfo.Size
+                If textStyle.Font.Size <> GlobalSettings.HighlightIndex Then
+                    .FontSize = textStyle.Font.Size * 20
+                    GlobalSettings.HighlightIndex = textStyle.Font.Size
                 End If
                 'In the end we insert our new text in HRE output window
                 .Text = text
@@ -255,18 +255,18 @@ Partial Module AutoReportModule
             'following line first appends a line to the end of output window
             'and then inserts the new text in HRE output window
             With GlobalSettings.LastOutputForm.textControl1.Selection
-                .Bold = textStyle.FontInfo.Bold 'setting bold feature
-                GlobalSettings.SheetCount = textStyle.FontInfo.Bold
-                .Italic = textStyle.FontInfo.Italics 'setting italic feature
-                GlobalSettings.SelectedSheetIndex = textStyle.FontInfo.Italics
-                .Underline = If(textStyle.FontInfo.Underline = -1, CType(16912, TXTextControl.FontUnderlineStyle), CType(20992, TXTextControl.FontUnderlineStyle)) ' setting underline feature
-                GlobalSettings.ActiveSheetIndex = textStyle.FontInfo.Underline
-                .ForeColor = textStyle.FontColor 'setting foreground color for text
-                GlobalSettings.HighlightColor = textStyle.FontColor
-                .FontName = textStyle.FontInfo.FontName ' setting font name for text
-                GlobalSettings.HighlightColorName = textStyle.FontInfo.FontName
-                .FontSize = textStyle.FontInfo.Size * 20 'setting size for text
-                GlobalSettings.HighlightIndex = textStyle.FontInfo.Size
+                .Bold = textStyle.Font.Bold 'setting bold feature
+                GlobalSettings.SheetCount = textStyle.Font.Bold
+                .Italic = textStyle.Font.Italics 'setting italic feature
+                GlobalSettings.SelectedSheetIndex = textStyle.Font.Italics
+                .Underline = If(textStyle.Font.Underline = -1, CType(16912, TXTextControl.FontUnderlineStyle), CType(20992, TXTextControl.FontUnderlineStyle)) ' setting underline feature
+                GlobalSettings.ActiveSheetIndex = textStyle.Font.Underline
+                .ForeColor = textStyle.Color 'setting foreground color for text
+                GlobalSettings.HighlightColor = textStyle.Color
+                .FontName = textStyle.Font.FontName ' setting font name for text
+                GlobalSettings.HighlightColorName = textStyle.Font.FontName
+                .FontSize = textStyle.Font.Size * 20 'setting size for text
+                GlobalSettings.HighlightIndex = textStyle.Font.Size
                 .Text = text 'writing text in HRE output window
             End With
             GlobalSettings.IsHighlighted = True 'to say text is written
@@ -281,7 +281,7 @@ Partial Module AutoReportModule
             Dim titleGraphics As Graphics
             titleGraphics = GlobalSettings.LastOutputForm.CreateGraphics()
             Dim titleFont As Font
-            titleFont = New Font(GlobalSettings.CurrentTextLine.Font.FontName, textStyle.FontInfo.Size, System.Drawing.FontStyle.Bold)
+            titleFont = New Font(GlobalSettings.CurrentTextLine.Font.FontName, textStyle.Font.Size, System.Drawing.FontStyle.Bold)
             Dim lineWidth As Double
             'one line width: saw to leave 0.25 inch margin to avoid overlap with footer text.
             lineWidth = ChartHelpers.ToPrintUnitsRounded(GetDefaultFontSize() - 0.25)
@@ -359,8 +359,8 @@ Partial Module AutoReportModule
                 valueText = FormatValue(value, CType(precision, _Precision), "") & ", X = " & vbTab
         End Select
         'bold and italicize (in more legible bold italic input/HE for output code)
-        runStyle.FontInfo.Bold = style.Bold
-        runStyle.FontInfo.Italics = style.Italics
+        runStyle.Font.Bold = style.Bold
+        runStyle.Font.Italics = style.Italics
         AppendRun(valueText, runStyle, valueKind >= 2)
     End Sub
 End Module

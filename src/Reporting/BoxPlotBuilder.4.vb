@@ -71,9 +71,9 @@ Namespace Reporting
             CriticalValueTable.ResetOmnibusResult(_normTestTwo)
             _normTestOne.MaxMoments = 4
             _normTestTwo.MaxMoments = 4
-            _normTestOne.Sb1z = 0.0#
+            _normTestOne.SkewnessB1Z = 0.0#
             _normTestOne.B2prob = 1.0#
-            _normTestTwo.Sb1z = 0.0#
+            _normTestTwo.SkewnessB1Z = 0.0#
             _normTestTwo.B2prob = 1.0#
 
             MultiGroupAnalysis.InitMannWhitneyResult(_mannWhitneyResult)

@@ -438,9 +438,9 @@ Namespace Reporting
                 ' selects string 202321 and 3 selects string 202328. Any other value makes Choose
                 ' return Nothing, so ClassifyBound has to keep _tableRowStart in the range 1 to 3.
                 AutoReportModule.AppendValues(StringTable.ReadString(918330), 0, _scratchObjectA, _endRow, _scratchObjectE, _endRow, Choose(_tableRowStart, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, _heVarianceType, "", 0)
-                MultiGroupAnalysis.ClassifyBound(_normTestOne.Sb1z, _normTestOne.Sb1Prob, _scratchObjectA, _scratchObjectE, _upperBound, _tableRowStart, _footerText, _yAxisTitle)
+                MultiGroupAnalysis.ClassifyBound(_normTestOne.SkewnessB1Z, _normTestOne.Sb1Prob, _scratchObjectA, _scratchObjectE, _upperBound, _tableRowStart, _footerText, _yAxisTitle)
                 AutoReportModule.AppendValues(StringTable.ReadString(423334), 0, _scratchObjectA, _endRow, _scratchObjectE, _endRow, Choose(_tableRowStart, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, _heVarianceType, "", 0)
-                MultiGroupAnalysis.ClassifyBound(_normTestOne.B2z, _normTestOne.B2prob, _scratchObjectA, _scratchObjectE, _upperBound, _tableRowStart, _footerText, _yAxisTitle)
+                MultiGroupAnalysis.ClassifyBound(_normTestOne.KurtosisB2Z, _normTestOne.B2prob, _scratchObjectA, _scratchObjectE, _upperBound, _tableRowStart, _footerText, _yAxisTitle)
                 AutoReportModule.AppendValues(StringTable.ReadString(423351), 0, _scratchObjectA, _endRow, _scratchObjectE, _endRow, Choose(_tableRowStart, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, _heVarianceType, "", 0)
                 MultiGroupAnalysis.ClassifyBound(_normTestOne.OmniK, _normTestOne.OmniProb, _scratchObjectA, _scratchObjectE, _upperBound, _tableRowStart, _footerText, _yAxisTitle)
                 AutoReportModule.AppendValues(StringTable.ReadString(1002449), 0, _scratchObjectA, _endRow, _scratchObjectE, _endRow, Choose(_tableRowStart, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, _heVarianceType, "", 0)
@@ -458,9 +458,9 @@ Namespace Reporting
                 ' _testStatistic, not from _normTestTwo.
                 MultiGroupAnalysis.ClassifyBound(_confidenceHigh, _testStatistic, _scratchObjectA, _scratchObjectE, _upperBound, _tableRowStart, _footerText, _yAxisTitle)
                 AutoReportModule.AppendValues(StringTable.ReadString(918330), 0, _scratchObjectA, _endRow, _scratchObjectE, _endRow, Choose(_tableRowStart, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, _heVarianceType, "", 0)
-                MultiGroupAnalysis.ClassifyBound(_normTestTwo.Sb1z, _normTestTwo.Sb1Prob, _scratchObjectA, _scratchObjectE, _upperBound, _tableRowStart, _footerText, _yAxisTitle)
+                MultiGroupAnalysis.ClassifyBound(_normTestTwo.SkewnessB1Z, _normTestTwo.Sb1Prob, _scratchObjectA, _scratchObjectE, _upperBound, _tableRowStart, _footerText, _yAxisTitle)
                 AutoReportModule.AppendValues(StringTable.ReadString(423334), 0, _scratchObjectA, _endRow, _scratchObjectE, _endRow, Choose(_tableRowStart, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, _heVarianceType, "", 0)
-                MultiGroupAnalysis.ClassifyBound(_normTestTwo.B2z, _normTestTwo.B2prob, _scratchObjectA, _scratchObjectE, _upperBound, _tableRowStart, _footerText, _yAxisTitle)
+                MultiGroupAnalysis.ClassifyBound(_normTestTwo.KurtosisB2Z, _normTestTwo.B2prob, _scratchObjectA, _scratchObjectE, _upperBound, _tableRowStart, _footerText, _yAxisTitle)
                 AutoReportModule.AppendValues(StringTable.ReadString(423351), 0, _scratchObjectA, _endRow, _scratchObjectE, _endRow, Choose(_tableRowStart, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, _heVarianceType, "", 0)
                 MultiGroupAnalysis.ClassifyBound(_normTestTwo.OmniK, _normTestTwo.OmniProb, _scratchObjectA, _scratchObjectE, _upperBound, _tableRowStart, _footerText, _yAxisTitle)
                 AutoReportModule.AppendValues(StringTable.ReadString(1002449), 0, _scratchObjectA, _endRow, _scratchObjectE, _endRow, Choose(_tableRowStart, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, _heVarianceType, "", 0)

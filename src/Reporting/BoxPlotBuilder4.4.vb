@@ -74,9 +74,9 @@ Namespace Reporting
             CriticalValueTable.ResetOmnibusResult(NormalityTestTwo)
             NormalityTestOne.MaxMoments = 4
             NormalityTestTwo.MaxMoments = 4
-            NormalityTestOne.Sb1z = 0
+            NormalityTestOne.SkewnessB1Z = 0
             NormalityTestOne.B2prob = 1
-            NormalityTestTwo.Sb1z = 0
+            NormalityTestTwo.SkewnessB1Z = 0
             NormalityTestTwo.B2prob = 1
             MultiGroupAnalysis.InitMannWhitneyResult(MannWhitneySettings)
             MultiGroupAnalysis.ResetEqualVariance(VarianceOption)

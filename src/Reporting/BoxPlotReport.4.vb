@@ -54,8 +54,8 @@ Namespace Reporting
             CriticalValueTable.ResetOmnibusResult(NormTest1)
             CriticalValueTable.ResetOmnibusResult(NormTest2)
             NormTest1.MaxMoments = 4 : NormTest2.MaxMoments = 4
-            NormTest1.Sb1z = 0.0 : NormTest1.B2prob = 1.0
-            NormTest2.Sb1z = 0.0 : NormTest2.B2prob = 1.0
+            NormTest1.SkewnessB1Z = 0.0 : NormTest1.B2prob = 1.0
+            NormTest2.SkewnessB1Z = 0.0 : NormTest2.B2prob = 1.0
             MultiGroupAnalysis.InitMannWhitneyResult(MannWhitneyResult)
             MultiGroupAnalysis.ResetEqualVariance(EqualVarianceResult)
 

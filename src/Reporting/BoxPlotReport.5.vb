@@ -369,9 +369,9 @@ Partial Friend NotInheritable Class BoxPlotReport
                 AutoReportModule.AppendValues(StringTable.ReadString(918330), 0, ObjectSlot10, DecimalPlaces, ObjectSlot14, DecimalPlaces, Choose(Counter3, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, ReportWriter, "", 0)
                 ' The three rows after the first one use NormTest1, and the first one uses
                 ' Stat1/Prob1. All four rows describe group 1 (Header2).
-                MultiGroupAnalysis.ClassifyBound(NormTest1.Sb1z, NormTest1.Sb1Prob, ObjectSlot10, ObjectSlot14, FTestAlpha, Counter3, AlphaFormat, ProbFormat)
+                MultiGroupAnalysis.ClassifyBound(NormTest1.SkewnessB1Z, NormTest1.Sb1Prob, ObjectSlot10, ObjectSlot14, FTestAlpha, Counter3, AlphaFormat, ProbFormat)
                 AutoReportModule.AppendValues(StringTable.ReadString(423334), 0, ObjectSlot10, DecimalPlaces, ObjectSlot14, DecimalPlaces, Choose(Counter3, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, ReportWriter, "", 0)
-                MultiGroupAnalysis.ClassifyBound(NormTest1.B2z, NormTest1.B2prob, ObjectSlot10, ObjectSlot14, FTestAlpha, Counter3, AlphaFormat, ProbFormat)
+                MultiGroupAnalysis.ClassifyBound(NormTest1.KurtosisB2Z, NormTest1.B2prob, ObjectSlot10, ObjectSlot14, FTestAlpha, Counter3, AlphaFormat, ProbFormat)
                 AutoReportModule.AppendValues(StringTable.ReadString(423351), 0, ObjectSlot10, DecimalPlaces, ObjectSlot14, DecimalPlaces, Choose(Counter3, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, ReportWriter, "", 0)
                 MultiGroupAnalysis.ClassifyBound(NormTest1.OmniK, NormTest1.OmniProb, ObjectSlot10, ObjectSlot14, FTestAlpha, Counter3, AlphaFormat, ProbFormat)
                 AutoReportModule.AppendValues(StringTable.ReadString(1002449), 0, ObjectSlot10, DecimalPlaces, ObjectSlot14, DecimalPlaces, Choose(Counter3, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, ReportWriter, "", 0)
@@ -388,9 +388,9 @@ Partial Friend NotInheritable Class BoxPlotReport
                 AutoReportModule.Invoke(StringTable.ReadString(623702), 0, StringTable.ReadString(830729), 0, StringTable.ReadString(870809), 0, FormattedStatistic, 0, ReportWriter)
                 MultiGroupAnalysis.ClassifyBound(Stat2, Prob2, ObjectSlot10, ObjectSlot14, FTestAlpha, Counter3, AlphaFormat, ProbFormat)
                 AutoReportModule.AppendValues(StringTable.ReadString(918330), 0, ObjectSlot10, DecimalPlaces, ObjectSlot14, DecimalPlaces, Choose(Counter3, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, ReportWriter, "", 0)
-                MultiGroupAnalysis.ClassifyBound(NormTest2.Sb1z, NormTest2.Sb1Prob, ObjectSlot10, ObjectSlot14, FTestAlpha, Counter3, AlphaFormat, ProbFormat)
+                MultiGroupAnalysis.ClassifyBound(NormTest2.SkewnessB1Z, NormTest2.Sb1Prob, ObjectSlot10, ObjectSlot14, FTestAlpha, Counter3, AlphaFormat, ProbFormat)
                 AutoReportModule.AppendValues(StringTable.ReadString(423334), 0, ObjectSlot10, DecimalPlaces, ObjectSlot14, DecimalPlaces, Choose(Counter3, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, ReportWriter, "", 0)
-                MultiGroupAnalysis.ClassifyBound(NormTest2.B2z, NormTest2.B2prob, ObjectSlot10, ObjectSlot14, FTestAlpha, Counter3, AlphaFormat, ProbFormat)
+                MultiGroupAnalysis.ClassifyBound(NormTest2.KurtosisB2Z, NormTest2.B2prob, ObjectSlot10, ObjectSlot14, FTestAlpha, Counter3, AlphaFormat, ProbFormat)
                 AutoReportModule.AppendValues(StringTable.ReadString(423351), 0, ObjectSlot10, DecimalPlaces, ObjectSlot14, DecimalPlaces, Choose(Counter3, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, ReportWriter, "", 0)
                 MultiGroupAnalysis.ClassifyBound(NormTest2.OmniK, NormTest2.OmniProb, ObjectSlot10, ObjectSlot14, FTestAlpha, Counter3, AlphaFormat, ProbFormat)
                 AutoReportModule.AppendValues(StringTable.ReadString(1002449), 0, ObjectSlot10, DecimalPlaces, ObjectSlot14, DecimalPlaces, Choose(Counter3, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, ReportWriter, "", 0)

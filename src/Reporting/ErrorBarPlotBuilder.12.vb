@@ -74,9 +74,9 @@ Partial Friend NotInheritable Class ErrorBarPlotBuilder
         ClassifyStatistic(Options.AD, Options.ADProb, Data1, CriticalValue, Options.AlphaAssumptions, NumRows, Options.Fmt(12), Options.Fmt(8))
         AutoReportModule.AppendValues(StringTable.ReadString(842562), 0, Data1, _lineCounter, CriticalValue, _lineCounter, Choose(NumRows, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, Context, "", 0)
 
-        ClassifyStatistic(Options.Ntd.Sb1z, Options.Ntd.Sb1Prob, Data1, CriticalValue, Options.AlphaAssumptions, NumRows, Options.Fmt(12), Options.Fmt(8))
+        ClassifyStatistic(Options.Ntd.SkewnessB1Z, Options.Ntd.Sb1Prob, Data1, CriticalValue, Options.AlphaAssumptions, NumRows, Options.Fmt(12), Options.Fmt(8))
         AutoReportModule.AppendValues(StringTable.ReadString(918355), 0, Data1, _lineCounter, CriticalValue, _lineCounter, Choose(NumRows, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, Context, "", 0)
-        ClassifyStatistic(Options.Ntd.B2z, Options.Ntd.B2prob, Data1, CriticalValue, Options.AlphaAssumptions, NumRows, Options.Fmt(12), Options.Fmt(8))
+        ClassifyStatistic(Options.Ntd.KurtosisB2Z, Options.Ntd.B2prob, Data1, CriticalValue, Options.AlphaAssumptions, NumRows, Options.Fmt(12), Options.Fmt(8))
         AutoReportModule.AppendValues(StringTable.ReadString(918394), 0, Data1, _lineCounter, CriticalValue, _lineCounter, Choose(NumRows, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, Context, "", 0)
         ClassifyStatistic(Options.Ntd.OmniK, Options.Ntd.OmniProb, Data1, CriticalValue, Options.AlphaAssumptions, NumRows, Options.Fmt(12), Options.Fmt(8))
         AutoReportModule.AppendValues(StringTable.ReadString(918433), 0, Data1, _lineCounter, CriticalValue, _lineCounter, Choose(NumRows, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, Context, "", 0)

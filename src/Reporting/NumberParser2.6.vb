@@ -28,7 +28,7 @@ Partial Module NumberParser2
         Dim saturation As Double
         Dim brightness As Double
         Dim tValue As Double
-        With entry.C(3)
+        With entry.Components(3)
             hue = .A(0) / 255 * 360
 
             saturation = .A(1) / 255
@@ -87,7 +87,7 @@ Partial Module NumberParser2
             If green < 0 Then green = 0
             If blue < 0 Then blue = 0
         End With
-        With entry.C(1)
+        With entry.Components(1)
             .A(0) = red
             .A(1) = green
             .A(2) = blue
@@ -111,7 +111,7 @@ Partial Module NumberParser2
         Dim divisor As Double
         Dim high As Double
         Dim mid As Double
-        With entry.C(4)
+        With entry.Components(4)
             hue = .A(0) / 255
             saturation = .A(1) / 255
             intensity = .A(2) / 255
@@ -180,7 +180,7 @@ Partial Module NumberParser2
             If green < 0 Then green = 0
             If blue < 0 Then blue = 0
         End With
-        With entry.C(1)
+        With entry.Components(1)
             .A(0) = red
             .A(1) = green
             .A(2) = blue

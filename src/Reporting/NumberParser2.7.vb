@@ -45,7 +45,7 @@ Partial Module NumberParser2
         Dim red As Double
         Dim saturation As Double
         Dim brightness As Double
-        With entry.C(1)
+        With entry.Components(1)
             red = .A(0) / 255.0#
             green = .A(1) / 255.0#
             blue = .A(2) / 255.0#
@@ -92,7 +92,7 @@ Partial Module NumberParser2
             hue = hue / 360.0#
         End If
 
-        With entry.C(3)
+        With entry.Components(3)
             ' Int truncates instead of rounding, so 0.999 * 255 gives 254.
             .A(0) = Int(hue * 255.0#)
             .A(1) = Int(saturation * 255.0#)
@@ -120,7 +120,7 @@ Partial Module NumberParser2
         Dim total As Double
         Dim saturation As Double
 
-        With entry.C(1)
+        With entry.Components(1)
             total = .A(0) + .A(1) + .A(2)
 
             ' A black input has total 0 and would divide by zero, so it gets all zeros.
@@ -203,7 +203,7 @@ Partial Module NumberParser2
             End If
         End With
 
-        With entry.C(4)
+        With entry.Components(4)
             .A(0) = CInt(hue)
             .A(1) = CInt(saturation)
             .A(2) = CInt(intensity)
@@ -219,7 +219,7 @@ Partial Module NumberParser2
         Dim xValue As Double
         Dim yValue As Double
 
-        With entry.C(1)
+        With entry.Components(1)
             red = .A(0) / 255.0#
             green = .A(1) / 255.0#
             blue = .A(2) / 255.0#
@@ -261,7 +261,7 @@ Partial Module NumberParser2
             zValue = 0.0#
         End If
 
-        With entry.C(5)
+        With entry.Components(5)
             .A(0) = CInt(xValue)
             .A(1) = CInt(yValue)
             .A(2) = CInt(zValue)
@@ -450,7 +450,7 @@ Partial Module NumberParser2
         Dim inputValue As Single
         Dim value As Double
         For channel = 0 To 2
-            inputValue = entry.C(entry.IC).A(channel)
+            inputValue = entry.Components(entry.IC).A(channel)
             ClampChannelValue(entry.IC, channel, inputValue, value, panel)
         Next channel
     End Sub

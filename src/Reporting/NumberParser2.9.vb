@@ -68,9 +68,9 @@ Partial Module NumberParser2
     ''' </summary>
     Sub ApplyColorMatrix(ByRef d As Reporting2.ColorType)
         Dim outRed, outGreen, blue, red, green As Double
-        red = (d.C(5).A(0) / 255#)
-        green = (d.C(5).A(1) / 255#)
-        blue = (d.C(5).A(2) / 255#)
+        red = (d.Components(5).A(0) / 255#)
+        green = (d.Components(5).A(1) / 255#)
+        blue = (d.Components(5).A(2) / 255#)
         ' Fixed XYZ-to-linear-RGB matrix; no gamma curve is applied to the result.
         outRed = 3.240479 * red - 1.53715 * green - 0.498535 * blue
         outGreen = -0.969256 * red + 1.875992 * green + 0.041556 * blue
@@ -89,9 +89,9 @@ Partial Module NumberParser2
         If outRed < 0 Then outRed = 0
         If outGreen < 0 Then outGreen = 0
         If blue < 0 Then blue = 0
-        d.C(5).A(0) = CInt(outRed)
-        d.C(5).A(1) = CInt(outGreen)
-        d.C(5).A(2) = CInt(blue)
+        d.Components(5).A(0) = CInt(outRed)
+        d.Components(5).A(1) = CInt(outGreen)
+        d.Components(5).A(2) = CInt(blue)
     End Sub
 End Module
 End Namespace

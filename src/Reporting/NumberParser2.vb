@@ -116,9 +116,9 @@ Partial Module NumberParser2
 
     Public Sub InitColorEntry(ByRef userColor As Reporting2.ColorType)
         ' Six color slots per entry, each holding three channels in A(0 To 2).
-        ReDim userColor.C(0 To 5)
+        ReDim userColor.Components(0 To 5)
         For b As Integer = 0 To 5 'init user colors
-            ReDim userColor.C(b).A(0 To 2)
+            ReDim userColor.Components(b).A(0 To 2)
         Next
     End Sub
 
@@ -216,8 +216,8 @@ Partial Module NumberParser2
                                     ' Blending reads the split channels in C(1).A, so each key
                                     ' color must have been split (as SplitColorChannels does)
                                     ' before this runs.
-                                    L1 = userColors(Ic1).C(1).A(Ic2)
-                                    L2 = userColors(Ic1 + 1).C(1).A(Ic2)
+                                    L1 = userColors(Ic1).Components(1).A(Ic2)
+                                    L2 = userColors(Ic1 + 1).Components(1).A(Ic2)
                                     ' The step is set so a gap stops one step short of the next
                                     ' key, which then starts the following gap. Example: red 0 to
                                     ' 90 over 3 slots gives 0, 30, 60.
@@ -228,13 +228,13 @@ Partial Module NumberParser2
                                 For Ic3 = 0 To Incr0
                                     iCnt = iCnt + 1
                                     For Ind2 = 0 To 2
-                                        OutRGB.C(1).A(Ind2) = CInt(userColors(Ic1).C(1).A(Ind2) + Maxstep(Ind2) * Ic3)
+                                        OutRGB.Components(1).A(Ind2) = CInt(userColors(Ic1).Components(1).A(Ind2) + Maxstep(Ind2) * Ic3)
                                         ' Only the low end is held at 0 here; the high end is left
                                         ' to ClampToRgb.
-                                        If OutRGB.C(1).A(Ind2) < 0 Then OutRGB.C(1).A(Ind2) = 0
+                                        If OutRGB.Components(1).A(Ind2) < 0 Then OutRGB.Components(1).A(Ind2) = 0
                                     Next Ind2
 
-                                    outColors(iCnt) = ClampToRgb(OutRGB.C(1).A(0), OutRGB.C(1).A(1), OutRGB.C(1).A(2))  'pass red green blue
+                                    outColors(iCnt) = ClampToRgb(OutRGB.Components(1).A(0), OutRGB.Components(1).A(1), OutRGB.Components(1).A(2))  'pass red green blue
                                 Next
                         End Select
                     Next
@@ -254,9 +254,9 @@ Partial Module NumberParser2
         'REDCALC
         'Colors are integers, BBGGRR
 
-        userColor.C(1).A(2) = userColor.X \ 65536 Mod 256 'x=the underlying color in color scale color or usercol
-        userColor.C(1).A(1) = userColor.X \ 256 Mod 256
-        userColor.C(1).A(0) = userColor.X Mod 256
+        userColor.Components(1).A(2) = userColor.X \ 65536 Mod 256 'x=the underlying color in color scale color or usercol
+        userColor.Components(1).A(1) = userColor.X \ 256 Mod 256
+        userColor.Components(1).A(0) = userColor.X Mod 256
     End Sub
 
     Public Sub SetDefaultStyles()

@@ -191,11 +191,11 @@ Partial Friend NotInheritable Class PanelReportWriter
     Call AutoReportModule.AppendValues(StringTable.ReadString(842562), 0, Context, _rowCount, Extra, _rowCount, Choose(Position, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, HeaderInfo, "", 0)
 
     'D'Agostino - Skewness Test.
-    Call ClassifyProbability(_model.Ntd.Sb1z, _model.Ntd.Sb1Prob, Context, Extra, _model.AlphaAssumptions, Position, _model.Fmt(12), _model.Fmt(8))
+    Call ClassifyProbability(_model.Ntd.SkewnessB1Z, _model.Ntd.Sb1Prob, Context, Extra, _model.AlphaAssumptions, Position, _model.Fmt(12), _model.Fmt(8))
     Call AutoReportModule.AppendValues(StringTable.ReadString(918355), 0, Context, _rowCount, Extra, _rowCount, Choose(Position, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, HeaderInfo, "", 0)
 
     'D'Agostino - Kurtosis Test.
-    Call ClassifyProbability(_model.Ntd.B2z, _model.Ntd.B2prob, Context, Extra, _model.AlphaAssumptions, Position, _model.Fmt(12), _model.Fmt(8))
+    Call ClassifyProbability(_model.Ntd.KurtosisB2Z, _model.Ntd.B2prob, Context, Extra, _model.AlphaAssumptions, Position, _model.Fmt(12), _model.Fmt(8))
     Call AutoReportModule.AppendValues(StringTable.ReadString(918394), 0, Context, _rowCount, Extra, _rowCount, Choose(Position, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, HeaderInfo, "", 0)
 
     'D'Agostino-Pearson K2 Test.

@@ -159,10 +159,10 @@ Partial Friend NotInheritable Class RegressionReport
          ClassifyProbability(_results.AD, _results.ADProb, _cacheEntry, _lockHandle, _results.AlphaAssumptions, _retryCount, _results.Fmt(12), _results.Fmt(8))
          AutoReportModule.AppendValues(StringTable.ReadString(842562), 0, _cacheEntry, _sampleCount, _lockHandle, _sampleCount, Choose(_retryCount, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, _header, "", 0)
 
-         ClassifyProbability(_results.Ntd.Sb1z, _results.Ntd.Sb1Prob, _cacheEntry, _lockHandle, _results.AlphaAssumptions, _retryCount, _results.Fmt(12), _results.Fmt(8))
+         ClassifyProbability(_results.Ntd.SkewnessB1Z, _results.Ntd.Sb1Prob, _cacheEntry, _lockHandle, _results.AlphaAssumptions, _retryCount, _results.Fmt(12), _results.Fmt(8))
          AutoReportModule.AppendValues(StringTable.ReadString(918355), 0, _cacheEntry, _sampleCount, _lockHandle, _sampleCount, Choose(_retryCount, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, _header, "", 0)
 
-         ClassifyProbability(_results.Ntd.B2z, _results.Ntd.B2prob, _cacheEntry, _lockHandle, _results.AlphaAssumptions, _retryCount, _results.Fmt(12), _results.Fmt(8))
+         ClassifyProbability(_results.Ntd.KurtosisB2Z, _results.Ntd.B2prob, _cacheEntry, _lockHandle, _results.AlphaAssumptions, _retryCount, _results.Fmt(12), _results.Fmt(8))
          AutoReportModule.AppendValues(StringTable.ReadString(918394), 0, _cacheEntry, _sampleCount, _lockHandle, _sampleCount, Choose(_retryCount, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, _header, "", 0)
 
          ClassifyProbability(_results.Ntd.OmniK, _results.Ntd.OmniProb, _cacheEntry, _lockHandle, _results.AlphaAssumptions, _retryCount, _results.Fmt(12), _results.Fmt(8))

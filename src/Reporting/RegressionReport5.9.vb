@@ -127,10 +127,10 @@ Namespace Reporting
             Call ClassifyTestResult(_model.AD, _model.ADProb, _cachedValue, _lastValue, _model.AlphaAssumptions, _pageHeight, _model.Fmt(12), _model.Fmt(8))
             Call AutoReportModule.AppendValues(StringTable.ReadString(842562), 0, _cachedValue, DefaultInt, _lastValue, DefaultInt, Choose(_pageHeight, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, _reportState, "", 0)
 
-            Call ClassifyTestResult(_model.Ntd.Sb1z, _model.Ntd.Sb1Prob, _cachedValue, _lastValue, _model.AlphaAssumptions, _pageHeight, _model.Fmt(12), _model.Fmt(8))
+            Call ClassifyTestResult(_model.Ntd.SkewnessB1Z, _model.Ntd.Sb1Prob, _cachedValue, _lastValue, _model.AlphaAssumptions, _pageHeight, _model.Fmt(12), _model.Fmt(8))
             Call AutoReportModule.AppendValues(StringTable.ReadString(918355), 0, _cachedValue, DefaultInt, _lastValue, DefaultInt, Choose(_pageHeight, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, _reportState, "", 0)
 
-            Call ClassifyTestResult(_model.Ntd.B2z, _model.Ntd.B2prob, _cachedValue, _lastValue, _model.AlphaAssumptions, _pageHeight, _model.Fmt(12), _model.Fmt(8))
+            Call ClassifyTestResult(_model.Ntd.KurtosisB2Z, _model.Ntd.B2prob, _cachedValue, _lastValue, _model.AlphaAssumptions, _pageHeight, _model.Fmt(12), _model.Fmt(8))
             Call AutoReportModule.AppendValues(StringTable.ReadString(918394), 0, _cachedValue, DefaultInt, _lastValue, DefaultInt, Choose(_pageHeight, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, _reportState, "", 0)
 
             'Omnibus normality test

@@ -24,10 +24,10 @@ Namespace Reporting
             FormatCells(_model.AD, _model.ADProb, _lastResult, _cachedValue, _model.AlphaAssumptions, _alphaLevel, _model.Fmt(12), _model.Fmt(8))
             AutoReportModule.AppendValues(StringTable.ReadString(842562), 0, _lastResult, ZeroPad, _cachedValue, ZeroPad, Choose(_alphaLevel, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, _reportWriter, "", 0)
 
-            FormatCells(_model.Ntd.Sb1z, _model.Ntd.Sb1Prob, _lastResult, _cachedValue, _model.AlphaAssumptions, _alphaLevel, _model.Fmt(12), _model.Fmt(8))
+            FormatCells(_model.Ntd.SkewnessB1Z, _model.Ntd.Sb1Prob, _lastResult, _cachedValue, _model.AlphaAssumptions, _alphaLevel, _model.Fmt(12), _model.Fmt(8))
             AutoReportModule.AppendValues(StringTable.ReadString(918355), 0, _lastResult, ZeroPad, _cachedValue, ZeroPad, Choose(_alphaLevel, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, _reportWriter, "", 0)
 
-            FormatCells(_model.Ntd.B2z, _model.Ntd.B2prob, _lastResult, _cachedValue, _model.AlphaAssumptions, _alphaLevel, _model.Fmt(12), _model.Fmt(8))
+            FormatCells(_model.Ntd.KurtosisB2Z, _model.Ntd.B2prob, _lastResult, _cachedValue, _model.AlphaAssumptions, _alphaLevel, _model.Fmt(12), _model.Fmt(8))
             AutoReportModule.AppendValues(StringTable.ReadString(918394), 0, _lastResult, ZeroPad, _cachedValue, ZeroPad, Choose(_alphaLevel, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, _reportWriter, "", 0)
 
             FormatCells(_model.Ntd.OmniK, _model.Ntd.OmniProb, _lastResult, _cachedValue, _model.AlphaAssumptions, _alphaLevel, _model.Fmt(12), _model.Fmt(8))

@@ -163,11 +163,11 @@ Partial Friend NotInheritable Class RegressionReport8
     AutoReportModule.AppendValues(StringTable.ReadString(1161105), 0, Z, TmpMR.Dbl, ZP, TmpMR.Dbl, Choose(ZP1, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, Ft, "", 0)
 
     'D'Agostino Skewness Test with 1 df
-    FormatTestResult(TmpMR.Ntd.Sb1z, TmpMR.Ntd.Sb1Prob, Z, ZP, TmpMR.AlphaAssumptions, ZP1, TmpMR.Fmt(12), TmpMR.Fmt(8))
+    FormatTestResult(TmpMR.Ntd.SkewnessB1Z, TmpMR.Ntd.Sb1Prob, Z, ZP, TmpMR.AlphaAssumptions, ZP1, TmpMR.Fmt(12), TmpMR.Fmt(8))
     AutoReportModule.AppendValues(StringTable.ReadString(918355), 0, Z, TmpMR.Dbl, ZP, TmpMR.Dbl, Choose(ZP1, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, Ft, "", 0)
 
     'D'Agostino Kurtosis Test with 1 df
-    FormatTestResult(TmpMR.Ntd.B2z, TmpMR.Ntd.B2prob, Z, ZP, TmpMR.AlphaAssumptions, ZP1, TmpMR.Fmt(12), TmpMR.Fmt(8))
+    FormatTestResult(TmpMR.Ntd.KurtosisB2Z, TmpMR.Ntd.B2prob, Z, ZP, TmpMR.AlphaAssumptions, ZP1, TmpMR.Fmt(12), TmpMR.Fmt(8))
     AutoReportModule.AppendValues(StringTable.ReadString(918394), 0, Z, TmpMR.Dbl, ZP, TmpMR.Dbl, Choose(ZP1, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, Ft, "", 0)
 
     'Omnibus K Square Test with 2 df

@@ -84,10 +84,10 @@ Namespace Reporting
 				MultiGroupAnalysis.ClassifyBound(_modelResult.AD, _modelResult.ADProb, _lowerBound, _tagObject, _modelResult.AlphaAssumptions, _precision)
 				AutoReportModule.AppendValues((StringTable.ReadString(1161105)), 0, _lowerBound, _doubleFlag, _tagObject, _doubleFlag, Choose(_precision, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, _headerState, "", 0)
 
-				MultiGroupAnalysis.ClassifyBound(_modelResult.Ntd.Sb1z, _modelResult.Ntd.Sb1Prob, _lowerBound, _tagObject, _modelResult.AlphaAssumptions, _precision)
+				MultiGroupAnalysis.ClassifyBound(_modelResult.Ntd.SkewnessB1Z, _modelResult.Ntd.Sb1Prob, _lowerBound, _tagObject, _modelResult.AlphaAssumptions, _precision)
 				AutoReportModule.AppendValues((StringTable.ReadString(918355)), 0, _lowerBound, _doubleFlag, _tagObject, _doubleFlag, Choose(_precision, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, _headerState, "", 0)
 
-				MultiGroupAnalysis.ClassifyBound(_modelResult.Ntd.B2z, _modelResult.Ntd.B2prob, _lowerBound, _tagObject, _modelResult.AlphaAssumptions, _precision)
+				MultiGroupAnalysis.ClassifyBound(_modelResult.Ntd.KurtosisB2Z, _modelResult.Ntd.B2prob, _lowerBound, _tagObject, _modelResult.AlphaAssumptions, _precision)
 				AutoReportModule.AppendValues((StringTable.ReadString(918394)), 0, _lowerBound, _doubleFlag, _tagObject, _doubleFlag, Choose(_precision, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, _headerState, "", 0)
 
 				MultiGroupAnalysis.ClassifyBound(_modelResult.Ntd.OmniK, _modelResult.Ntd.OmniProb, _lowerBound, _tagObject, _modelResult.AlphaAssumptions, _precision)

@@ -538,12 +538,12 @@ Namespace Reporting
                                                    Choose(_sampleMarker, "", StringTable.ReadString(822551), StringTable.ReadString(822504)), 0,
                                                    _heResult, "", 0)
 
-                Call MultiGroupAnalysis.ClassifyBound(_normTestC.Sb1z, _normTestC.Sb1Prob, _sourceItemOne, _sourceItemFive, _noteValue, _sampleMarker)
+                Call MultiGroupAnalysis.ClassifyBound(_normTestC.SkewnessB1Z, _normTestC.Sb1Prob, _sourceItemOne, _sourceItemFive, _noteValue, _sampleMarker)
                 Call AutoReportModule.AppendValues(StringTable.ReadString(837673), 0, _sourceItemOne, _noFlag, _sourceItemFive, _noFlag,
                                                    Choose(_sampleMarker, "", StringTable.ReadString(822551), StringTable.ReadString(822504)), 0,
                                                    _heResult, "", 0)
 
-                Call MultiGroupAnalysis.ClassifyBound(_normTestC.B2z, _normTestC.B2prob, _sourceItemOne, _sourceItemFive, _noteValue, _sampleMarker)
+                Call MultiGroupAnalysis.ClassifyBound(_normTestC.KurtosisB2Z, _normTestC.B2prob, _sourceItemOne, _sourceItemFive, _noteValue, _sampleMarker)
                 Call AutoReportModule.AppendValues(StringTable.ReadString(822584), 0, _sourceItemOne, _noFlag, _sourceItemFive, _noFlag,
                                                    Choose(_sampleMarker, "", StringTable.ReadString(822551), StringTable.ReadString(822504)), 0,
                                                    _heResult, "", 0)

@@ -37,9 +37,9 @@ Namespace Reporting
             NormalityShapiro.MaxMoments = 4
             ' These defaults stay in place when the normality block is skipped because Cycle is
             ' zero.
-            NormalityResult.Sb1z = 0
+            NormalityResult.SkewnessB1Z = 0
             NormalityResult.B2prob = 1
-            NormalityShapiro.Sb1z = 0
+            NormalityShapiro.SkewnessB1Z = 0
             NormalityShapiro.B2prob = 1
 
             _rowCount = 0

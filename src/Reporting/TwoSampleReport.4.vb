@@ -83,9 +83,9 @@ Namespace Reporting
             NormTestOne.MaxMoments = 4
             NormTestTwo.MaxMoments = 4
 
-            NormTestOne.Sb1z = 0.0#
+            NormTestOne.SkewnessB1Z = 0.0#
             NormTestOne.B2prob = 1.0#
-            NormTestTwo.Sb1z = 0.0#
+            NormTestTwo.SkewnessB1Z = 0.0#
             NormTestTwo.B2prob = 1.0#
 
             MultiGroupAnalysis.InitMannWhitneyResult(MannWhitneyResult)

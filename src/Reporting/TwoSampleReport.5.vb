@@ -340,10 +340,10 @@ Partial Friend NotInheritable Class TwoSampleReport
             ' ScratchInt1 selects through Choose with the same 1-to-3 mapping as the t-test rows.
             AutoReportModule.AppendValues(StringTable.ReadString(918330), 0, _headerCell, FieldWidth, _toolbarItem, FieldWidth, Choose(ScratchInt1, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, ReportObject, "", 0)
 
-            MultiGroupAnalysis.ClassifyBound(NormTestOne.Sb1z, NormTestOne.Sb1Prob, _headerCell, _toolbarItem, ProbeValue, ScratchInt1, ProbFormat, ZeroFormat)
+            MultiGroupAnalysis.ClassifyBound(NormTestOne.SkewnessB1Z, NormTestOne.Sb1Prob, _headerCell, _toolbarItem, ProbeValue, ScratchInt1, ProbFormat, ZeroFormat)
             AutoReportModule.AppendValues(StringTable.ReadString(423334), 0, _headerCell, FieldWidth, _toolbarItem, FieldWidth, Choose(ScratchInt1, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, ReportObject, "", 0)
 
-            MultiGroupAnalysis.ClassifyBound(NormTestOne.B2z, NormTestOne.B2prob, _headerCell, _toolbarItem, ProbeValue, ScratchInt1, ProbFormat, ZeroFormat)
+            MultiGroupAnalysis.ClassifyBound(NormTestOne.KurtosisB2Z, NormTestOne.B2prob, _headerCell, _toolbarItem, ProbeValue, ScratchInt1, ProbFormat, ZeroFormat)
             AutoReportModule.AppendValues(StringTable.ReadString(423351), 0, _headerCell, FieldWidth, _toolbarItem, FieldWidth, Choose(ScratchInt1, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, ReportObject, "", 0)
 
             MultiGroupAnalysis.ClassifyBound(NormTestOne.OmniK, NormTestOne.OmniProb, _headerCell, _toolbarItem, ProbeValue, ScratchInt1, ProbFormat, ZeroFormat)
@@ -366,10 +366,10 @@ Partial Friend NotInheritable Class TwoSampleReport
             MultiGroupAnalysis.ClassifyBound(ValueTwo, ProbTwo, _headerCell, _toolbarItem, ProbeValue, ScratchInt1, ProbFormat, ZeroFormat)
             AutoReportModule.AppendValues(StringTable.ReadString(918330), 0, _headerCell, FieldWidth, _toolbarItem, FieldWidth, Choose(ScratchInt1, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, ReportObject, "", 0)
 
-            MultiGroupAnalysis.ClassifyBound(NormTestTwo.Sb1z, NormTestTwo.Sb1Prob, _headerCell, _toolbarItem, ProbeValue, ScratchInt1, ProbFormat, ZeroFormat)
+            MultiGroupAnalysis.ClassifyBound(NormTestTwo.SkewnessB1Z, NormTestTwo.Sb1Prob, _headerCell, _toolbarItem, ProbeValue, ScratchInt1, ProbFormat, ZeroFormat)
             AutoReportModule.AppendValues(StringTable.ReadString(423334), 0, _headerCell, FieldWidth, _toolbarItem, FieldWidth, Choose(ScratchInt1, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, ReportObject, "", 0)
 
-            MultiGroupAnalysis.ClassifyBound(NormTestTwo.B2z, NormTestTwo.B2prob, _headerCell, _toolbarItem, ProbeValue, ScratchInt1, ProbFormat, ZeroFormat)
+            MultiGroupAnalysis.ClassifyBound(NormTestTwo.KurtosisB2Z, NormTestTwo.B2prob, _headerCell, _toolbarItem, ProbeValue, ScratchInt1, ProbFormat, ZeroFormat)
             AutoReportModule.AppendValues(StringTable.ReadString(423351), 0, _headerCell, FieldWidth, _toolbarItem, FieldWidth, Choose(ScratchInt1, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, ReportObject, "", 0)
 
             MultiGroupAnalysis.ClassifyBound(NormTestTwo.OmniK, NormTestTwo.OmniProb, _headerCell, _toolbarItem, ProbeValue, ScratchInt1, ProbFormat, ZeroFormat)

@@ -68,9 +68,9 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 			ElseIf item = GetSpinBox3().Name Then
 				Plot.Labs.Comments(GetCheckedListBox07().SelectedIndex + 1).ShiftH(Plot.Labs.Comments(GetCheckedListBox07().SelectedIndex + 1).LayType) = GetSpinBox3().Value
 			ElseIf item = GetSpinBox72().Name Then
-				Plot.PD.DataWidth = GetSpinBox72().Value
+				Plot.PlotData.DataWidth = GetSpinBox72().Value
 			ElseIf item = GetSpinBox74().Name Then
-				Plot.PD.DataHeight = GetSpinBox74().Value
+				Plot.PlotData.DataHeight = GetSpinBox74().Value
 			ElseIf item = GetSpinBoxNc8().Name Then
 				Plot.Legend.MarginInside(0) = GetSpinBoxNc8().Value
 			ElseIf item = GetSpinBoxNc7().Name Then
@@ -141,35 +141,35 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 			ElseIf item = ReadSpinBox07().Name Then
 				Plot.Legend.ValueLabels2(_indexArrayC(GetCheckedListBox03().SelectedIndex + 1)).Length = ReadSpinBox07().Value
 			ElseIf item = GetSpinBox17().Name Then
-				Plot.PD.Margin(2) = GetSpinBox17().Value
+				Plot.PlotData.Margin(2) = GetSpinBox17().Value
 			ElseIf item = GetSpinBox22().Name Then
-				Plot.PD.Margin(3) = GetSpinBox22().Value
+				Plot.PlotData.Margin(3) = GetSpinBox22().Value
 			ElseIf item = GetSpinBox42().Name Then
-				Plot.PD.Margin(0) = GetSpinBox42().Value
+				Plot.PlotData.Margin(0) = GetSpinBox42().Value
 			ElseIf item = GetSpinBox33().Name Then
-				Plot.PD.Margin(1) = GetSpinBox33().Value
+				Plot.PlotData.Margin(1) = GetSpinBox33().Value
 			ElseIf item = GetSpinBox16().Name Then
-				Plot.PD.BackgroundTransparency = GetSpinBox16().Value
+				Plot.PlotData.BackgroundTransparency = GetSpinBox16().Value
 			ElseIf item = GetSpinBox14().Name Then
-				Plot.PD.InteriorTransparency = GetSpinBox14().Value
+				Plot.PlotData.InteriorTransparency = GetSpinBox14().Value
 			ElseIf item = GetSpinBox34().Name Then
 				Plot.Legend.Transparency = GetSpinBox34().Value
 			ElseIf item = SpinBox1().Name Then
-				Plot.Sun.NumXBins = SpinBox1().Value
+				Plot.SunFlower.NumXBins = SpinBox1().Value
 			ElseIf item = SpinBox2().Name Then
-				Plot.Sun.NumYBins = SpinBox2().Value
+				Plot.SunFlower.NumYBins = SpinBox2().Value
 			ElseIf item = SpinBox4().Name Then
-				Plot.Sun.NumZBins = SpinBox4().Value
+				Plot.SunFlower.NumZBins = SpinBox4().Value
 			ElseIf item = SpinBox3().Name Then
-				Plot.Sun.MaxPetals = SpinBox3().Value
+				Plot.SunFlower.MaxPetals = SpinBox3().Value
 			ElseIf item = GetSpinBox23().Name Then
 				' The flag is set before the size changes, and only the two example-size spinners
 				' set it.
 				_exRangeChanged = 1
-				Plot.Ex.NumGroups = GetSpinBox23().Value
+				Plot.DataLimits.NumGroups = GetSpinBox23().Value
 			ElseIf item = GetSpinBox13().Name Then
 				_exRangeChanged = 1
-				Plot.Ex.NumPointsPerGroup = GetSpinBox13().Value
+				Plot.DataLimits.NumPointsPerGroup = GetSpinBox13().Value
 			End If
 			' This redraw runs after every enabled change, even when the sender's name matches no
 			' branch and nothing was stored.

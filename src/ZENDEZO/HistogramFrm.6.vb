@@ -43,20 +43,20 @@ Partial Public NotInheritable Class HistogramFrm
             Case CheckBoxHist_Cumulative.Name
                 ' SetFlagFromCheckBox stores only the flag. It is used where no dependent panel
                 ' needs enabling, unlike ToggleControlAndFlag.
-                PlotRenderer3.SetFlagFromCheckBox(CheckBoxHist_Cumulative, _histogram.HP.CumulativeScale)
+                PlotRenderer3.SetFlagFromCheckBox(CheckBoxHist_Cumulative, _histogram.HistoParameters.CumulativeScale)
 
             Case CheckBoxHist_ActiveFill.Name
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxHist_ActiveFill, PanelHist_ActiveFill, _histogram.HP.Histo.ActiveFill)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxHist_ActiveFill, PanelHist_ActiveFill, _histogram.HistoParameters.Histo.ActiveFill)
                 ' The line list is refreshed after each line or fill toggle, so it matches the
                 ' series that are currently active.
                 RefreshLineList()
 
             Case CheckBoxHist_ActiveLine.Name
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxHist_ActiveLine, PanelHist_ActiveLine, _histogram.HP.Histo.ActiveLine)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxHist_ActiveLine, PanelHist_ActiveLine, _histogram.HistoParameters.Histo.ActiveLine)
                 RefreshLineList()
 
             Case CheckBoxHor_InteriorLines.Name
-                PlotRenderer3.SetFlagFromCheckBox(CheckBoxHor_InteriorLines, _histogram.HP.InteriorLines)
+                PlotRenderer3.SetFlagFromCheckBox(CheckBoxHor_InteriorLines, _histogram.HistoParameters.InteriorLines)
 
             Case CheckBoxVert_ActiveLine.Name
                 PlotRenderer3.ToggleControlAndFlag(CheckBoxVert_ActiveLine, PanelVert_ActiveLine, _histogram.DTraceLine.ActiveLine)
@@ -87,13 +87,13 @@ Partial Public NotInheritable Class HistogramFrm
                 RefreshLineList()
 
             Case CheckBoxPnt_ShowBackgroundFrame.Name
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxPnt_ShowBackgroundFrame, PanelPnt_ShowBackgroundFrame, _histogram.PD.ShowBackgroundFrame)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxPnt_ShowBackgroundFrame, PanelPnt_ShowBackgroundFrame, _histogram.PlotDataSet.ShowBackgroundFrame)
 
             Case CheckBoxPnt_ShowBackgroundFill.Name
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxPnt_ShowBackgroundFill, PanelPnt_ShowBackgroundFill, _histogram.PD.ShowBackgroundFill)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxPnt_ShowBackgroundFill, PanelPnt_ShowBackgroundFill, _histogram.PlotDataSet.ShowBackgroundFill)
 
             Case CheckBoxPnt_ShowInteriorFill.Name
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxPnt_ShowInteriorFill, PanelPnt_ShowInteriorFill, _histogram.PD.ShowInteriorFill)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxPnt_ShowInteriorFill, PanelPnt_ShowInteriorFill, _histogram.PlotDataSet.ShowInteriorFill)
 
             ' In the label, axis, reference and tick cases below, horizontal checkboxes address
             ' Axis(0) and Axis(2), and vertical ones Axis(1) and Axis(3).
@@ -335,7 +335,7 @@ Partial Public NotInheritable Class HistogramFrm
                 ' _exGroupsChanged is set to 1 whichever way the box was ticked; nothing in this
                 ' handler sets it back.
                 _exGroupsChanged = 1
-                PlotRenderer3.SetFlagFromCheckBox(CheckBoxExtBound1, _histogram.Ex.XIntsOnly)
+                PlotRenderer3.SetFlagFromCheckBox(CheckBoxExtBound1, _histogram.ExtentLimits.XIntsOnly)
 
         End Select
 

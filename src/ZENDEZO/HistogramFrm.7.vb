@@ -235,7 +235,7 @@ Partial Public Class HistogramFrm
 			' Either button opens one editor that covers axes 2 and 3 together.
 			Case GetButton10.Name, GetButton7.Name
 				_intSetting3 = 217
-				Reporting.HistogramAxis.ShowAxisEditor(_histogram.Axis(2), _histogram.Axis(3), _histogram.HP, _hasAxis23Major, _hasAxis23Minor, Reporting.ResourceStrings.ReadString(51398), _formTypeCode)
+				Reporting.HistogramAxis.ShowAxisEditor(_histogram.Axis(2), _histogram.Axis(3), _histogram.HistoParameters, _hasAxis23Major, _hasAxis23Minor, Reporting.ResourceStrings.ReadString(51398), _formTypeCode)
 				
 			Case Button9.Name, Button7.Name
 				_intSetting3 = 218
