@@ -93,7 +93,7 @@ Partial Public NotInheritable Class BarChartFrm
         End If
         ' The mapping is reversed from the control order. Orientation 1 checks FirstRadioButton
         ' and 0 checks SecondRadioButton. Other values change neither button.
-        Select Case Chart.PD.Orientation
+        Select Case Chart.PlotData.Orientation
             Case 1
                 FirstRadioButton.Checked = True
             Case 0
@@ -432,22 +432,22 @@ Partial Public NotInheritable Class BarChartFrm
         SetComboText(ComboBox048, lineItems, Chart.GridLine1(1).Txt)
         SetComboText(ComboBox038, lineItems, Chart.GridLine2(1).Txt)
 
-        InitCheckBoxEnable(CheckBox068, Panel060, Chart.PD.ShowBackgroundFill)
-        InitFillSplitButton(SplitButton066, Chart.PD.BackgroundFill)
-        InitSpinBox(SpinBox062, Chart.PD.BackgroundTransparency)
-        InitCheckBoxEnable(CheckBox070, SplitButton058, Chart.PD.ShowBackgroundFrame)
-        InitLineGroupButton(SplitButton058, Chart.PD.BackgroundFrame)
-        InitCheckBoxEnable(ShowGridCheckBox, ChartPanel, Chart.PD.ShowInteriorFill)
-        InitFillSplitButton(SplitButton12, Chart.PD.InteriorFill)
-        InitSpinBox(SpinBox13, Chart.PD.InteriorTransparency)
-        InitSpinBox(SpinBox6, Chart.PD.DataHeight)
-        InitSpinBox(SpinBox5, Chart.PD.DataWidth)
+        InitCheckBoxEnable(CheckBox068, Panel060, Chart.PlotData.ShowBackgroundFill)
+        InitFillSplitButton(SplitButton066, Chart.PlotData.BackgroundFill)
+        InitSpinBox(SpinBox062, Chart.PlotData.BackgroundTransparency)
+        InitCheckBoxEnable(CheckBox070, SplitButton058, Chart.PlotData.ShowBackgroundFrame)
+        InitLineGroupButton(SplitButton058, Chart.PlotData.BackgroundFrame)
+        InitCheckBoxEnable(ShowGridCheckBox, ChartPanel, Chart.PlotData.ShowInteriorFill)
+        InitFillSplitButton(SplitButton12, Chart.PlotData.InteriorFill)
+        InitSpinBox(SpinBox13, Chart.PlotData.InteriorTransparency)
+        InitSpinBox(SpinBox6, Chart.PlotData.DataHeight)
+        InitSpinBox(SpinBox5, Chart.PlotData.DataWidth)
         ' The margin indices are not in control order. SpinSlot1 to SpinSlot4 show Margin 2, 3, 0
         ' and 1.
-        InitSpinBox(SpinSlot1, Chart.PD.Margin(2))
-        InitSpinBox(SpinSlot2, Chart.PD.Margin(3))
-        InitSpinBox(SpinSlot4, Chart.PD.Margin(0))
-        InitSpinBox(SpinSlot3, Chart.PD.Margin(1))
+        InitSpinBox(SpinSlot1, Chart.PlotData.Margin(2))
+        InitSpinBox(SpinSlot2, Chart.PlotData.Margin(3))
+        InitSpinBox(SpinSlot4, Chart.PlotData.Margin(0))
+        InitSpinBox(SpinSlot3, Chart.PlotData.Margin(1))
         InitButton(Button080)
         InitButton(Button078)
         InitButton(Button0762)
@@ -502,15 +502,15 @@ Partial Public NotInheritable Class BarChartFrm
         End With
         FillCommentList(0)
 
-        InitSpinBox(SpinBox2, Chart.Ex.NumGroups)
-        InitSpinBox(ThirdSpinBox, Chart.Ex.NumSubGroups)
+        InitSpinBox(SpinBox2, Chart.AxisLimits.NumGroups)
+        InitSpinBox(ThirdSpinBox, Chart.AxisLimits.NumSubGroups)
         If Not _isLoaded Then
             AddHandler RadioButton106.CheckedChanged, AddressOf OnFormatSourceChanged
             AddHandler RadioButton104.CheckedChanged, AddressOf OnFormatSourceChanged
         End If
         ' Panel092 is enabled only when Custom is 1. Values other than 0 and 1 leave both radios
         ' and the panel unchanged.
-        Select Case Chart.Ex.Custom
+        Select Case Chart.AxisLimits.Custom
             Case 0
                 RadioButton106.Checked = True
                 Panel092.Enabled = False
@@ -520,8 +520,8 @@ Partial Public NotInheritable Class BarChartFrm
         End Select
         ' CStr formats the number with the current culture, so the decimal separator in these
         ' combo texts follows the user's regional settings.
-        SetComboText(ComboBox094, StringTable.ReadString(80702), CStr(Chart.Ex.YMin))
-        SetComboText(ComboBox098, StringTable.ReadString(80813), CStr(Chart.Ex.YMax))
+        SetComboText(ComboBox094, StringTable.ReadString(80702), CStr(Chart.AxisLimits.YMin))
+        SetComboText(ComboBox098, StringTable.ReadString(80813), CStr(Chart.AxisLimits.YMax))
 
         ' TogglePanelCollapse gets True only when PlotWidth is exactly 1. The icon below shows
         ' Expand only for 0 and Collapse for every other value, so the two are decided separately.

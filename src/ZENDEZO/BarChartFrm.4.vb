@@ -42,7 +42,7 @@ Partial Public NotInheritable Class BarChartFrm
         Select Case BoxPlot.SPL.GraphicsInitType
             Case 0
                 Chart.UnhideColumns(FormType)
-                BarChartRenderer.FillBoxPlotData(Chart.Ex, BoxPlot, Chart.PlotType)
+                BarChartRenderer.FillBoxPlotData(Chart.AxisLimits, BoxPlot, Chart.PlotType)
                 SaveButton.Text = StringTable.ReadString(44165)
             Case 1
                 CurveFitting.UniqueNameCounter = CurveFitting.UniqueNameCounter + 1
@@ -59,7 +59,7 @@ Partial Public NotInheritable Class BarChartFrm
                     BoxPlot.InString = Chart.GetWorkspaceName()
                 End If
                 Chart.SetupWorksheet(CInt(FormType), BoxPlot.InString)
-                BarChartRenderer.FillBoxPlotData(Chart.Ex, BoxPlot, Chart.PlotType)
+                BarChartRenderer.FillBoxPlotData(Chart.AxisLimits, BoxPlot, Chart.PlotType)
                 SaveButton.Text = StringTable.ReadString(44165)
             Case 2
                 With ShowLegendCheckBox

@@ -34,10 +34,10 @@ Partial Public NotInheritable Class BarChartFrm
             Case SortCheckBox.Name : PlotRenderer3.SetFlagFromCheckBox(SortCheckBox, Chart.ReverseGroupAxisOrder)
             Case OutlineCheckBox.Name : PlotRenderer3.SetFlagFromCheckBox(OutlineCheckBox, Chart.ReverseSubGroupOrder)
 
-            Case CheckBox070.Name : PlotRenderer3.ToggleControlAndFlag(CheckBox070, SplitButton058, Chart.PD.ShowBackgroundFrame)
-            Case CheckBox068.Name : PlotRenderer3.ToggleControlAndFlag(CheckBox068, Panel060, Chart.PD.ShowBackgroundFill)
+            Case CheckBox070.Name : PlotRenderer3.ToggleControlAndFlag(CheckBox070, SplitButton058, Chart.PlotData.ShowBackgroundFrame)
+            Case CheckBox068.Name : PlotRenderer3.ToggleControlAndFlag(CheckBox068, Panel060, Chart.PlotData.ShowBackgroundFill)
 
-            Case ShowGridCheckBox.Name : PlotRenderer3.ToggleControlAndFlag(ShowGridCheckBox, ChartPanel, Chart.PD.ShowInteriorFill)
+            Case ShowGridCheckBox.Name : PlotRenderer3.ToggleControlAndFlag(ShowGridCheckBox, ChartPanel, Chart.PlotData.ShowInteriorFill)
             Case CheckBox6.Name : PlotRenderer3.ToggleControlAndFlag(CheckBox6, Panel16, Chart.Axis(0).Label.Active)
             Case CheckBox5.Name : PlotRenderer3.ToggleControlAndFlag(CheckBox5, Panel64, Chart.Axis(1).Label.Active)
             Case CheckBox11.Name : PlotRenderer3.ToggleControlAndFlag(CheckBox11, Panel3, Chart.Axis(2).Label.Active)

@@ -58,7 +58,7 @@ Partial Public NotInheritable Class BarChartFrm
                     ' Axes 0 and 1 take position code 12 when Orientation is 0 and 10 otherwise.
                     ' Axes 2 and 3 use the opposite pairing, so the code follows the orientation
                     ' rather than the axis number.
-                    If Chart.PD.Orientation = 0 Then
+                    If Chart.PlotData.Orientation = 0 Then
                         pos0 = 12
                     Else
                         pos0 = 10
@@ -66,7 +66,7 @@ Partial Public NotInheritable Class BarChartFrm
                     AxisHelper.EditTextLine(0, pos0, StringTable.ReadString(86689), Chart.Axis(0).Label, FormType)
                 Case Button152.Name
                     _pendingChangeCount = 110
-                    If Chart.PD.Orientation = 0 Then
+                    If Chart.PlotData.Orientation = 0 Then
                         pos1 = 12
                     Else
                         pos1 = 10
@@ -74,7 +74,7 @@ Partial Public NotInheritable Class BarChartFrm
                     AxisHelper.EditTextLine(1, pos1, StringTable.ReadString(86768), Chart.Axis(1).Label, FormType)
                 Case Button62.Name
                     _pendingChangeCount = 111
-                    If Chart.PD.Orientation = 0 Then
+                    If Chart.PlotData.Orientation = 0 Then
                         pos2 = 10
                     Else
                         pos2 = 12
@@ -82,7 +82,7 @@ Partial Public NotInheritable Class BarChartFrm
                     AxisHelper.EditTextLine(2, pos2, StringTable.ReadString(86847), Chart.Axis(2).Label, FormType)
                 Case Button13.Name
                     _pendingChangeCount = 112
-                    If Chart.PD.Orientation = 0 Then
+                    If Chart.PlotData.Orientation = 0 Then
                         pos3 = 10
                     Else
                         pos3 = 12
@@ -99,7 +99,7 @@ Partial Public NotInheritable Class BarChartFrm
                 Case ButtonControl94.Name
                     ' Reference labels on axes 2 and 3 depend on orientation, unlike axes 0 and 1,
                     ' which always use 13.
-                    If Chart.PD.Orientation = 0 Then
+                    If Chart.PlotData.Orientation = 0 Then
                         refPos2 = 13
                     Else
                         refPos2 = 3
@@ -108,7 +108,7 @@ Partial Public NotInheritable Class BarChartFrm
                     AxisHelper.EditTextLine(2, refPos2, StringTable.ReadString(87195), Chart.Axis(2).Ref.Label, FormType)
                 Case ButtonControl102.Name
                     _pendingChangeCount = 116
-                    If Chart.PD.Orientation = 0 Then
+                    If Chart.PlotData.Orientation = 0 Then
                         refPos3 = 13
                     Else
                         refPos3 = 3
@@ -158,7 +158,7 @@ Partial Public NotInheritable Class BarChartFrm
                     AxisHelper.EditTextFormat(ButtonNC4, Chart.DataLabel, StringTable.ReadString(52164), FormType)
                 Case ButtonNC3.Name
                     _pendingChangeCount = 62
-                    If Chart.PD.Orientation = 0 Then
+                    If Chart.PlotData.Orientation = 0 Then
                         dataLabelPos = 12
                     Else
                         dataLabelPos = 10

@@ -38,9 +38,9 @@ Partial Public Class BoxPlotFrm
                 Case GetScaleSpin().Name
                     ' The spinner named Scale sets DataWidth and the one named Width sets
                     ' DataHeight. The getter names do not follow the property they drive.
-                    _boxPlot.PD.DataWidth = GetScaleSpin().Value
+                    _boxPlot.PlotData.DataWidth = GetScaleSpin().Value
                 Case GetWidthSpin().Name
-                    _boxPlot.PD.DataHeight = GetWidthSpin().Value
+                    _boxPlot.PlotData.DataHeight = GetWidthSpin().Value
                 Case GetSpinBox14().Name
                     _boxPlot.Box.PercentWidth = GetSpinBox14().Value
                 Case GetSpinBox22().Name
@@ -140,19 +140,19 @@ Partial Public Class BoxPlotFrm
                 Case GetSpinBox53().Name
                     ' The plot margins are filled by index, not in spinner-name order: 53 sets 2,
                     ' 54 sets 3, the unnumbered spinner sets 0 and 55 sets 1.
-                    _boxPlot.PD.Margin(2) = GetSpinBox53().Value
+                    _boxPlot.PlotData.Margin(2) = GetSpinBox53().Value
                 Case GetSpinBox54().Name
-                    _boxPlot.PD.Margin(3) = GetSpinBox54().Value
+                    _boxPlot.PlotData.Margin(3) = GetSpinBox54().Value
                 Case GetSpinBox().Name
-                    _boxPlot.PD.Margin(0) = GetSpinBox().Value
+                    _boxPlot.PlotData.Margin(0) = GetSpinBox().Value
                 Case GetSpinBox55().Name
-                    _boxPlot.PD.Margin(1) = GetSpinBox55().Value
+                    _boxPlot.PlotData.Margin(1) = GetSpinBox55().Value
                 Case GetMaxSpin().Name
                     ' The Max and Min spinners set the background and interior transparency, and
                     ' the Whisker spinner sets the legend transparency.
-                    _boxPlot.PD.BackgroundTransparency = GetMaxSpin().Value
+                    _boxPlot.PlotData.BackgroundTransparency = GetMaxSpin().Value
                 Case GetMinSpin().Name
-                    _boxPlot.PD.InteriorTransparency = GetMinSpin().Value
+                    _boxPlot.PlotData.InteriorTransparency = GetMinSpin().Value
                 Case GetWhiskerSpin().Name
                     _boxPlot.Legend.Transparency = GetWhiskerSpin().Value
                 Case get_SpinBoxTwo().Name

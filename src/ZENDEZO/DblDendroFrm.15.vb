@@ -62,7 +62,7 @@ Partial Public NotInheritable Class DblDendroFrm
 			Case Me.LineNonClusterVertSB.Name
 				Reporting.PlotRenderer3.DrawLinePreview((NewIndex), LineNonClusterVertSB, (_dendroStructure.Parms.NonClusterLineVars))
 			Case Me.BackgroundFrameSB.Name
-				Reporting.PlotRenderer3.DrawLinePreview((NewIndex), BackgroundFrameSB, (_dendroStructure.PD.BackgroundFrame))
+				Reporting.PlotRenderer3.DrawLinePreview((NewIndex), BackgroundFrameSB, (_dendroStructure.PlotData.BackgroundFrame))
 			Case Me.AxisTick1LineSB.Name
 				Reporting.PlotRenderer3.DrawLinePreview((NewIndex), AxisTick1LineSB, (_dendroStructure.Axis(0).Line))
 			Case Me.AxisTick2LineSB.Name

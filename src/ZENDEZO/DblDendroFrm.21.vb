@@ -13,7 +13,7 @@ Partial Public NotInheritable Class DblDendroFrm
   Private Sub LoadControlStates()
     ' Every load forces these two values to 0, whatever was saved. This happens before
     ' ResetAxisLabelLayouts receives the structure, so that call sees the zeroed values.
-    _dendroStructure.PD.Orientation = 0
+    _dendroStructure.PlotData.Orientation = 0
     _dendroStructure.Parms.DistanceDirection = 0
 
     ' Runs before any control is filled. The axis label layout is applied again by
@@ -505,36 +505,36 @@ Partial Public NotInheritable Class DblDendroFrm
 
     FillOrderList(0)
 
-    SetCheckAndPanelEnabled(GetEnableCheck, GetContentPanel, _dendroStructure.PD.ShowBackgroundFrame)
+    SetCheckAndPanelEnabled(GetEnableCheck, GetContentPanel, _dendroStructure.PlotData.ShowBackgroundFrame)
 
-    SetCheckAndPanelEnabled(GetShowCheck, GetMainPanel, _dendroStructure.PD.ShowBackgroundFill)
+    SetCheckAndPanelEnabled(GetShowCheck, GetMainPanel, _dendroStructure.PlotData.ShowBackgroundFill)
 
-    SetCheckAndPanelEnabled(GetFirstCheckBox, GetSidePanel2, _dendroStructure.PD.ShowInteriorFill)
+    SetCheckAndPanelEnabled(GetFirstCheckBox, GetSidePanel2, _dendroStructure.PlotData.ShowInteriorFill)
 
-    ApplyLineGroups(GetSplitAction, _dendroStructure.PD.BackgroundFrame)
+    ApplyLineGroups(GetSplitAction, _dendroStructure.PlotData.BackgroundFrame)
 
-    ApplyFillStyle(GetSplitButton28, _dendroStructure.PD.BackgroundFill)
+    ApplyFillStyle(GetSplitButton28, _dendroStructure.PlotData.BackgroundFill)
 
     ApplyFillStyle(GetSplitButton12, _dendroStructure.Parms.NonClusterFillRows)
 
     ApplyFillStyle(GetSplitButton012, _dendroStructure.Parms.NonClusterFillVars)
 
-    ApplyFillStyle(GetSplitButton27, _dendroStructure.PD.InteriorFill)
+    ApplyFillStyle(GetSplitButton27, _dendroStructure.PlotData.InteriorFill)
 
-    SetSpinValue(SpinBox3, _dendroStructure.PD.BackgroundTransparency)
+    SetSpinValue(SpinBox3, _dendroStructure.PlotData.BackgroundTransparency)
 
-    SetSpinValue(SpinBox22, _dendroStructure.PD.InteriorTransparency)
+    SetSpinValue(SpinBox22, _dendroStructure.PlotData.InteriorTransparency)
 
     SetSpinValue(GetSpinBoxNC1, _dendroStructure.Parms.NonClusterTransparencyRows)
 
     SetSpinValue(GetSpinBox022, _dendroStructure.Parms.NonClusterTransparencyVars)
 
-    SetSpinValue(GetSpinBoxNc1, _dendroStructure.PD.Margin(2))
-    SetSpinValue(GetSpinBoxNc2, _dendroStructure.PD.Margin(3))
+    SetSpinValue(GetSpinBoxNc1, _dendroStructure.PlotData.Margin(2))
+    SetSpinValue(GetSpinBoxNc2, _dendroStructure.PlotData.Margin(3))
 
-    SetSpinValue(SpinBox12, _dendroStructure.PD.Margin(0))
+    SetSpinValue(SpinBox12, _dendroStructure.PlotData.Margin(0))
 
-    SetSpinValue(GetSpinBoxNc3, _dendroStructure.PD.Margin(1))
+    SetSpinValue(GetSpinBoxNc3, _dendroStructure.PlotData.Margin(1))
 
     SetSpinValue(GetSpinBoxNC4, _dendroStructure.Parms.SpaceRows)
 
@@ -568,9 +568,9 @@ Partial Public NotInheritable Class DblDendroFrm
 
     SetCheckOnly(GetCheckBox012, _dendroStructure.Parms.TrunkRows)
 
-    SetSpinValue(GetSpinBoxNcFifth, _dendroStructure.PD.DataHeight)
+    SetSpinValue(GetSpinBoxNcFifth, _dendroStructure.PlotData.DataHeight)
 
-    SetSpinValue(GetSpinBoxNcFourth, _dendroStructure.PD.DataWidth)
+    SetSpinValue(GetSpinBoxNcFourth, _dendroStructure.PlotData.DataWidth)
 
     ' These three panels are disabled on every load, whatever the saved settings hold.
     GetPanel3.Enabled = False
@@ -663,13 +663,13 @@ Partial Public NotInheritable Class DblDendroFrm
 
     OnCleanupEmpty()
 
-    SetSpinValue(Spin_NumVars, _dendroStructure.Ex.NumVars)
+    SetSpinValue(Spin_NumVars, _dendroStructure.Extents.NumVars)
 
-    SetSpinValue(GetSpinBox03, _dendroStructure.Ex.MaxVariableClusters)
+    SetSpinValue(GetSpinBox03, _dendroStructure.Extents.MaxVariableClusters)
 
-    SetSpinValue(Spin_NumRows, _dendroStructure.Ex.NumRows)
+    SetSpinValue(Spin_NumRows, _dendroStructure.Extents.NumRows)
 
-    SetSpinValue(SpinBoxNc05, _dendroStructure.Ex.MaxRowClusters)
+    SetSpinValue(SpinBoxNc05, _dendroStructure.Extents.MaxRowClusters)
 
     WireButtonClick(GetCopyButton)
 

@@ -58,13 +58,13 @@ Partial Public NotInheritable Class DblDendroFrm
                PlotRenderer3.SetFlagFromCheckBox(CheckBox012, _dendroStructure.Parms.TrunkRows)
 
             Case EnableCheck.Name
-               PlotRenderer3.ToggleControlAndFlag(EnableCheck, ContentPanel, _dendroStructure.PD.ShowBackgroundFrame)
+               PlotRenderer3.ToggleControlAndFlag(EnableCheck, ContentPanel, _dendroStructure.PlotData.ShowBackgroundFrame)
 
             Case ShowCheck.Name
-               PlotRenderer3.ToggleControlAndFlag(ShowCheck, MainPanel, _dendroStructure.PD.ShowBackgroundFill)
+               PlotRenderer3.ToggleControlAndFlag(ShowCheck, MainPanel, _dendroStructure.PlotData.ShowBackgroundFill)
 
             Case FirstCheckBox.Name
-               PlotRenderer3.ToggleControlAndFlag(FirstCheckBox, SidePanel2, _dendroStructure.PD.ShowInteriorFill)
+               PlotRenderer3.ToggleControlAndFlag(FirstCheckBox, SidePanel2, _dendroStructure.PlotData.ShowInteriorFill)
 
             Case CheckBox34.Name
                ' Axis settings are indexed 0 to 3. The cases are not listed in axis order, so the

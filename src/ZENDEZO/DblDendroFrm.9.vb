@@ -49,7 +49,7 @@ Partial Public NotInheritable Class DblDendroFrm
                     AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47752), _dendroStructure.Labs.Title2(1), _formType)
                 Case GetButtonNc2().Name
                     _dataCount = 109
-                    If _dendroStructure.PD.Orientation = 0 Then
+                    If _dendroStructure.PlotData.Orientation = 0 Then
                         x = 18
                     Else
                         x = 10
@@ -89,7 +89,7 @@ Partial Public NotInheritable Class DblDendroFrm
                     End Select
                 Case GetButtonNc11().Name
                     _dataCount = 110
-                    If _dendroStructure.PD.Orientation = 0 Then
+                    If _dendroStructure.PlotData.Orientation = 0 Then
                         y = 18
                     Else
                         y = 10
@@ -124,7 +124,7 @@ Partial Public NotInheritable Class DblDendroFrm
                     End Select
                 Case GetButtonNc1().Name
                     _dataCount = 111
-                    If _dendroStructure.PD.Orientation = 0 Then
+                    If _dendroStructure.PlotData.Orientation = 0 Then
                         z = 10
                     Else
                         z = 12
@@ -160,7 +160,7 @@ Partial Public NotInheritable Class DblDendroFrm
                     End Select
                 Case GetButtonNc9().Name
                     _dataCount = 112
-                    If _dendroStructure.PD.Orientation = 0 Then
+                    If _dendroStructure.PlotData.Orientation = 0 Then
                         aa = 10
                     Else
                         aa = 12

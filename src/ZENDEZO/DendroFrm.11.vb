@@ -85,7 +85,7 @@ Partial Public NotInheritable Class DendroFrm
 		ElseIf btnName = Me.OutsideLine.Name Then
 			_chartIndex = 329
 			ColorName = StringTable.ReadString(55907)
-			AxisHelper.ShowLineStyleDialog(ColorName, Me.OutsideLine, _dendro.PD.BackgroundFrame, _dendro.PD.BackgroundFrameAddEnds, FormType)
+			AxisHelper.ShowLineStyleDialog(ColorName, Me.OutsideLine, _dendro.PlotData.BackgroundFrame, _dendro.PlotData.BackgroundFrameAddEnds, FormType)
 			''    InsideMapFrame
 		ElseIf btnName = Me.PrimarySplitButton.Name Then
 			_chartIndex = 319
@@ -131,9 +131,9 @@ Partial Public NotInheritable Class DendroFrm
 		If BtnName = Me.PrintSplitButton.Name Then
 			PlotRenderer3.UpdateSplitButtonImage(1, Index, Me.PrintSplitButton, _dendro.Dendro.NonClusterFill)
 		ElseIf BtnName = Me.SplitButton2.Name Then
-			PlotRenderer3.UpdateSplitButtonImage(1, Index, Me.SplitButton2, _dendro.PD.BackgroundFill)
+			PlotRenderer3.UpdateSplitButtonImage(1, Index, Me.SplitButton2, _dendro.PlotData.BackgroundFill)
 		ElseIf BtnName = Me.SplitButton12.Name Then
-			PlotRenderer3.UpdateSplitButtonImage(1, Index, Me.SplitButton12, _dendro.PD.InteriorFill)
+			PlotRenderer3.UpdateSplitButtonImage(1, Index, Me.SplitButton12, _dendro.PlotData.InteriorFill)
 		ElseIf BtnName = Me.SecondarySplitButton.Name Then
 			PlotRenderer3.UpdateSplitButtonImage(1, Index, Me.SecondarySplitButton, _dendro.Legend.Fill)
 		End If
@@ -150,10 +150,10 @@ Partial Public NotInheritable Class DendroFrm
 		Dim BtnName As String = Btn.Name
 		If BtnName = Me.SplitButton2.Name Then
 			_chartIndex = 44
-			PlotRenderer3.EditFill(Me.SplitButton2, _dendro.PD.BackgroundFill, FormType)
+			PlotRenderer3.EditFill(Me.SplitButton2, _dendro.PlotData.BackgroundFill, FormType)
 		ElseIf BtnName = Me.SplitButton12.Name Then
 			_chartIndex = 45
-			PlotRenderer3.EditFill(Me.SplitButton12, _dendro.PD.InteriorFill, FormType)
+			PlotRenderer3.EditFill(Me.SplitButton12, _dendro.PlotData.InteriorFill, FormType)
 		ElseIf BtnName = Me.SecondarySplitButton.Name Then
 			_chartIndex = 43
 			PlotRenderer3.EditFill(Me.SecondarySplitButton, _dendro.Legend.Fill, FormType)

@@ -9,7 +9,7 @@ Partial Public NotInheritable Class DendroFrm
 		' not) map one-to-one to the four radio buttons. On the first load these assignments run
 		' before OnOrientationChanged is attached below, so they cannot trigger it. On later loads
 		' the handler is already attached and may fire here.
-		If _dendro.PD.Orientation = 1 Then
+		If _dendro.PlotData.Orientation = 1 Then
 			If _dendro.Dendro.DistanceDirection = 0 Then
 				FourthRadio.Checked = True
 			Else
@@ -273,26 +273,26 @@ Partial Public NotInheritable Class DendroFrm
 		Call PopulateExtraDisplayList(0)
 		Call PopulateExtraLabelList(0)
 
-		Call SetCheckBoxState(PlotAreaFrameCheck, PlotAreaFramePanel, _dendro.PD.ShowBackgroundFrame)
-		Call SetCheckBoxState(PlotAreaFillCheck, PlotAreaFillPanel, _dendro.PD.ShowBackgroundFill)
-		Call SetCheckBoxState(DataWindowFillCheck, DataWindowFillPanel, _dendro.PD.ShowInteriorFill)
+		Call SetCheckBoxState(PlotAreaFrameCheck, PlotAreaFramePanel, _dendro.PlotData.ShowBackgroundFrame)
+		Call SetCheckBoxState(PlotAreaFillCheck, PlotAreaFillPanel, _dendro.PlotData.ShowBackgroundFill)
+		Call SetCheckBoxState(DataWindowFillCheck, DataWindowFillPanel, _dendro.PlotData.ShowInteriorFill)
 
-		Call ApplyLineGroups(PlotAreaFrameBut, _dendro.PD.BackgroundFrame)
-		Call ApplyFillSettings(SplitButton2, _dendro.PD.BackgroundFill)
+		Call ApplyLineGroups(PlotAreaFrameBut, _dendro.PlotData.BackgroundFrame)
+		Call ApplyFillSettings(SplitButton2, _dendro.PlotData.BackgroundFill)
 		' The non-cluster fill uses the same ApplyFillSettings path as the plot background and
 		' interior fills.
 		Call ApplyFillSettings(PrintSplitButton, _dendro.Dendro.NonClusterFill)
-		Call ApplyFillSettings(SplitButton12, _dendro.PD.InteriorFill)
+		Call ApplyFillSettings(SplitButton12, _dendro.PlotData.InteriorFill)
 
-		Call SetSpinBoxValue(SpinBoxNC03, _dendro.PD.BackgroundTransparency)
-		Call SetSpinBoxValue(SpinBoxNC01, _dendro.PD.InteriorTransparency)
+		Call SetSpinBoxValue(SpinBoxNC03, _dendro.PlotData.BackgroundTransparency)
+		Call SetSpinBoxValue(SpinBoxNC01, _dendro.PlotData.InteriorTransparency)
 		Call SetSpinBoxValue(CountSpinBox, _dendro.Dendro.NonClusterTransparency)
 		' Margins are loaded in the order 2, 3, 0, 1. Each spin box is bound to a fixed index, not
 		' to its position in this sequence.
-		Call SetSpinBoxValue(NcSpinBox01, _dendro.PD.Margin(2))
-		Call SetSpinBoxValue(NcSpinBox02, _dendro.PD.Margin(3))
-		Call SetSpinBoxValue(NcSpinBox04, _dendro.PD.Margin(0))
-		Call SetSpinBoxValue(NcSpinBox03, _dendro.PD.Margin(1))
+		Call SetSpinBoxValue(NcSpinBox01, _dendro.PlotData.Margin(2))
+		Call SetSpinBoxValue(NcSpinBox02, _dendro.PlotData.Margin(3))
+		Call SetSpinBoxValue(NcSpinBox04, _dendro.PlotData.Margin(0))
+		Call SetSpinBoxValue(NcSpinBox03, _dendro.PlotData.Margin(1))
 
 		Call WireButtonClick(ExitButton)
 		Call WireButtonClick(BrowseButton)
@@ -302,8 +302,8 @@ Partial Public NotInheritable Class DendroFrm
 		Call SetCheckBoxState(ShowCheckBox, SidePanel, _dendro.Dendro.ShowNonClusterLine)
 		Call SetCheckBoxState(EnableCheckBox, FooterPanel, _dendro.Dendro.ShowNonClusterFill)
 
-		Call SetSpinBoxValue(StepSpinBox, _dendro.PD.DataHeight)
-		Call SetSpinBoxValue(MaxValueSpinBox, _dendro.PD.DataWidth)
+		Call SetSpinBoxValue(StepSpinBox, _dendro.PlotData.DataHeight)
+		Call SetSpinBoxValue(MaxValueSpinBox, _dendro.PlotData.DataWidth)
 
 		' These three panels are disabled on every load, whatever the settings read here.
 		PanelThree.Enabled = False
@@ -365,8 +365,8 @@ Partial Public NotInheritable Class DendroFrm
 		' loaded, and before the legend spin boxes and combo indexes below.
 		Call UpdateLegendControls()
 
-		Call SetSpinBoxValue(DepthSpinBox, _dendro.Ex.Cutoff)
-		Call SetSpinBoxValue(FontSizeSpinBox, _dendro.Ex.NumRows)
+		Call SetSpinBoxValue(DepthSpinBox, _dendro.Extents.Cutoff)
+		Call SetSpinBoxValue(FontSizeSpinBox, _dendro.Extents.NumRows)
 
 		Call WireButtonClick(ExtraLegendButton)
 		Call WireButtonClick(ButtonThird)
@@ -403,7 +403,7 @@ Partial Public NotInheritable Class DendroFrm
 
 		' Ex.LinkType is one-based like Axis.Scale, so LinkType 2 selects item 1. The legend
 		' values in the calls below are passed through unchanged as zero-based indexes.
-		Call InitComboBoxIndex(ModeComboBox, LinkTypeItems, _dendro.Ex.LinkType - 1)
+		Call InitComboBoxIndex(ModeComboBox, LinkTypeItems, _dendro.Extents.LinkType - 1)
 		Call InitComboBoxIndex(ComboBoxControl3, SymDisplayItems, _dendro.Legend.GLabSymDisplayType)
 		Call InitComboBoxIndex(ComboBoxControl2, ActualSizeItems, _dendro.Legend.GLabUseActualSymSize)
 		Call InitComboBoxIndex(ComboBoxControl4, SquaresItems, _dendro.Legend.SLabDisplayAsSquares)

@@ -47,15 +47,15 @@ Partial Public NotInheritable Class DendroFrm
 
             Case chkBackgroundFrame.Name
 
-                PlotRenderer3.ToggleControlAndFlag(chkBackgroundFrame, PanelBackgroundFrame, _dendro.PD.ShowBackgroundFrame)
+                PlotRenderer3.ToggleControlAndFlag(chkBackgroundFrame, PanelBackgroundFrame, _dendro.PlotData.ShowBackgroundFrame)
 
             Case chkBackgroundFill.Name
 
-                PlotRenderer3.ToggleControlAndFlag(chkBackgroundFill, PanelBackgroundFill, _dendro.PD.ShowBackgroundFill)
+                PlotRenderer3.ToggleControlAndFlag(chkBackgroundFill, PanelBackgroundFill, _dendro.PlotData.ShowBackgroundFill)
 
             Case chkInteriorFill.Name
 
-                PlotRenderer3.ToggleControlAndFlag(chkInteriorFill, PanelInteriorFill, _dendro.PD.ShowInteriorFill)
+                PlotRenderer3.ToggleControlAndFlag(chkInteriorFill, PanelInteriorFill, _dendro.PlotData.ShowInteriorFill)
 
             ' The text-label boxes are offset by one axis: the All box drives Axis(0), and X, Y
             ' and Z drive Axis(1) to Axis(3). For the Lines, Ref and Major boxes, X to W map

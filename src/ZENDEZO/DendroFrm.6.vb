@@ -51,19 +51,19 @@ Namespace ZENDEZO
                         ' Orientation swaps the code between the axis pairs. With orientation 0,
                         ' axes 0 and 1 get 12 and axes 2 and 3 get 10; any other orientation
                         ' reverses this.
-                        If _dendro.PD.Orientation = 0 Then Ax = 12 Else Ax = 10
+                        If _dendro.PlotData.Orientation = 0 Then Ax = 12 Else Ax = 10
                         AxisHelper.EditTextLine(0, Ax, "", _dendro.Axis(0).Label, FormType)
                     Case Button12.Name
                         _chartIndex = 110
-                        If _dendro.PD.Orientation = 0 Then Ax = 12 Else Ax = 10
+                        If _dendro.PlotData.Orientation = 0 Then Ax = 12 Else Ax = 10
                         AxisHelper.EditTextLine(1, Ax, "", _dendro.Axis(1).Label, FormType)
                     Case Button01.Name
                         _chartIndex = 111
-                        If _dendro.PD.Orientation = 0 Then Ax = 10 Else Ax = 12
+                        If _dendro.PlotData.Orientation = 0 Then Ax = 10 Else Ax = 12
                         AxisHelper.EditTextLine(2, Ax, "", _dendro.Axis(2).Label, FormType)
                     Case Button10.Name
                         _chartIndex = 112
-                        If _dendro.PD.Orientation = 0 Then Ax = 10 Else Ax = 12
+                        If _dendro.PlotData.Orientation = 0 Then Ax = 10 Else Ax = 12
                         AxisHelper.EditTextLine(3, Ax, "", _dendro.Axis(3).Label, FormType)
                     Case Button07.Name
                         _chartIndex = 113
@@ -76,12 +76,12 @@ Namespace ZENDEZO
                     Case Button16.Name
                         ' Reference labels on axes 0 and 1 always use 13. On axes 2 and 3 they use
                         ' 13 only when orientation is 0, and 3 otherwise.
-                        If _dendro.PD.Orientation = 0 Then Ax = 13 Else Ax = 3
+                        If _dendro.PlotData.Orientation = 0 Then Ax = 13 Else Ax = 3
                         _chartIndex = 115
                         AxisHelper.EditTextLine(2, Ax, "", _dendro.Axis(2).Ref.Label, FormType)
                     Case Button08.Name
                         _chartIndex = 116
-                        If _dendro.PD.Orientation = 0 Then Ax = 13 Else Ax = 3
+                        If _dendro.PlotData.Orientation = 0 Then Ax = 13 Else Ax = 3
                         AxisHelper.EditTextLine(3, Ax, "", _dendro.Axis(3).Ref.Label, FormType)
                     Case Button09.Name
                         _chartIndex = 117

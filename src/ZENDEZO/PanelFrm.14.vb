@@ -153,14 +153,14 @@ Partial Public NotInheritable Class PanelFrm
                 Case Enums._FormType.ScatterPlot3DFrm
                     Cursor.Current = Cursors.WaitCursor
                     Dim ScatterPlot3DForm1 As ScatterPlot3DFrm = ScatterPlot3DFrm
-                    ScatterPlot3DForm1._plotSettings.SPL.GraphicsInitType = 1
+                    ScatterPlot3DForm1._plotSettings.Params.GraphicsInitType = 1
                     ScatterPlot3DForm1._plotSettings.InString = CStr(PanelObjects(Index).V(0))
                     Try
                         With PanelObjects(Index)
-                            ScatterPlot3DFrm._plotSettings.SPL.PlotSubType = .PlotSubType
-                            ScatterPlot3DFrm._plotSettings.SPL.ShowRadiusPct = .ShowRadiusPct
-                            ScatterPlot3DFrm._plotSettings.SPL.ShowAlpha = .ShowAlpha
-                            ScatterPlot3DFrm._plotSettings.SPL.ShowNoInt = .ShowNoInt
+                            ScatterPlot3DFrm._plotSettings.Params.PlotSubType = .PlotSubType
+                            ScatterPlot3DFrm._plotSettings.Params.ShowRadiusPct = .ShowRadiusPct
+                            ScatterPlot3DFrm._plotSettings.Params.ShowAlpha = .ShowAlpha
+                            ScatterPlot3DFrm._plotSettings.Params.ShowNoInt = .ShowNoInt
                             GlobalSettings.IsSelectionActive = ((PanelObjects(Index).EditPlotDuringRunIndex) > 0)
                             If GlobalSettings.IsSelectionActive Then GlobalSettings.IsPrinting = CType(PanelObjects(.EditPlotDuringRunIndex).V(0), Boolean) Else GlobalSettings.IsSelectionActive = False
                             ScatterPlot3DFrm.ShowDialog()
@@ -175,14 +175,14 @@ Partial Public NotInheritable Class PanelFrm
                 Case Enums._FormType.SurfacePlot3DFrm
                     Cursor.Current = Cursors.WaitCursor
                     Dim SurfacePlot3DForm1 As SurfacePlot3DFrm = SurfacePlot3DFrm
-                    SurfacePlot3DForm1.InputModel.SPL.GraphicsInitType = 1
+                    SurfacePlot3DForm1.InputModel.PlotParams.GraphicsInitType = 1
                     SurfacePlot3DForm1.InputModel.InString = CStr(PanelObjects(Index).V(0))
                     Try
                         With PanelObjects(Index)
-                            SurfacePlot3DFrm.InputModel.SPL.PlotSubType = .PlotSubType
-                            SurfacePlot3DFrm.InputModel.SPL.ShowRadiusPct = .ShowRadiusPct
-                            SurfacePlot3DFrm.InputModel.SPL.ShowAlpha = .ShowAlpha
-                            SurfacePlot3DFrm.InputModel.SPL.ShowNoInt = .ShowNoInt
+                            SurfacePlot3DFrm.InputModel.PlotParams.PlotSubType = .PlotSubType
+                            SurfacePlot3DFrm.InputModel.PlotParams.ShowRadiusPct = .ShowRadiusPct
+                            SurfacePlot3DFrm.InputModel.PlotParams.ShowAlpha = .ShowAlpha
+                            SurfacePlot3DFrm.InputModel.PlotParams.ShowNoInt = .ShowNoInt
                             GlobalSettings.IsSelectionActive = ((PanelObjects(Index).EditPlotDuringRunIndex) > 0)
                             If GlobalSettings.IsSelectionActive Then GlobalSettings.IsPrinting = CType(PanelObjects(.EditPlotDuringRunIndex).V(0), Boolean) Else GlobalSettings.IsSelectionActive = False
                             SurfacePlot3DFrm.ShowDialog()

@@ -18,7 +18,7 @@ Partial Public NotInheritable Class ParetoFrm
 		' Checked is set here before the handlers are wired, so on the first load this does not
 		' raise OnOrientationChanged. An Orientation other than 0 or 1 leaves both buttons as they
 		' were.
-		Select Case _barChart.PD.Orientation
+		Select Case _barChart.PlotData.Orientation
 			Case 1
 				RadioButtonNC1.Checked = True
 			Case 0
@@ -257,18 +257,18 @@ Partial Public NotInheritable Class ParetoFrm
 		FillNumOrderList(0)
 
 		'Background
-		SetCheckBoxState(ShowCheck, ExportSplit, _barChart.PD.ShowBackgroundFrame)
-		SetCheckBoxState(DetailCheck, FooterPanel3, _barChart.PD.ShowBackgroundFill)
-		SetCheckBoxState(CompareCheck, FilterPanel, _barChart.PD.ShowInteriorFill)
-		SetLineGroupsButton(ExportSplit, _barChart.PD.BackgroundFrame)
-		SetFillButton(SplitButton02, _barChart.PD.BackgroundFill)
-		SetFillButton(SplitButton01, _barChart.PD.InteriorFill)
-		SetSpinBoxValue(SpinBoxSecond, _barChart.PD.BackgroundTransparency)
-		SetSpinBoxValue(SpinBoxFirst, _barChart.PD.InteriorTransparency)
-		SetSpinBoxValue(SpinBoxNc1, _barChart.PD.Margin(2))
-		SetSpinBoxValue(SpinBoxNc2, _barChart.PD.Margin(3))
-		SetSpinBoxValue(SpinBoxNc4, _barChart.PD.Margin(0))
-		SetSpinBoxValue(SpinBoxNc3, _barChart.PD.Margin(1))
+		SetCheckBoxState(ShowCheck, ExportSplit, _barChart.PlotData.ShowBackgroundFrame)
+		SetCheckBoxState(DetailCheck, FooterPanel3, _barChart.PlotData.ShowBackgroundFill)
+		SetCheckBoxState(CompareCheck, FilterPanel, _barChart.PlotData.ShowInteriorFill)
+		SetLineGroupsButton(ExportSplit, _barChart.PlotData.BackgroundFrame)
+		SetFillButton(SplitButton02, _barChart.PlotData.BackgroundFill)
+		SetFillButton(SplitButton01, _barChart.PlotData.InteriorFill)
+		SetSpinBoxValue(SpinBoxSecond, _barChart.PlotData.BackgroundTransparency)
+		SetSpinBoxValue(SpinBoxFirst, _barChart.PlotData.InteriorTransparency)
+		SetSpinBoxValue(SpinBoxNc1, _barChart.PlotData.Margin(2))
+		SetSpinBoxValue(SpinBoxNc2, _barChart.PlotData.Margin(3))
+		SetSpinBoxValue(SpinBoxNc4, _barChart.PlotData.Margin(0))
+		SetSpinBoxValue(SpinBoxNc3, _barChart.PlotData.Margin(1))
 
 		'Bars
 		SetCheckBoxState(CheckBoxNC1, SplitButton13, _barChart.BarS.ShowConnectBetweenMeans)
@@ -282,8 +282,8 @@ Partial Public NotInheritable Class ParetoFrm
 		SetCheckBoxState(PreviewCheckBox, ConfirmButton2, _barChart.BarS.ShowFill)
 		SetCheckBoxState(ShowGridCheckBox, CancelButton, _barChart.BarS.ShowBorder)
 		SetCheckBoxState(DetailCheckBox, SplitButton23, _barChart.BarS.ShowLine)
-		SetSpinBoxValue(SecondarySpinBox, _barChart.PD.DataHeight)
-		SetSpinBoxValue(PrimarySpinBox, _barChart.PD.DataWidth)
+		SetSpinBoxValue(SecondarySpinBox, _barChart.PlotData.DataHeight)
+		SetSpinBoxValue(PrimarySpinBox, _barChart.PlotData.DataWidth)
 		' These panels are disabled on every load, whatever the stored settings are.
 		Panel09.Enabled = False
 		Panel05.Enabled = False
@@ -330,11 +330,11 @@ Partial Public NotInheritable Class ParetoFrm
 		SetButtonEvents(Button093)
 		SetButtonEvents(Button04)
 		SetButtonEvents(Button082)
-		SetSpinBoxValue(ThresholdSpinBox, _barChart.Ex.NumGroups)
+		SetSpinBoxValue(ThresholdSpinBox, _barChart.AxisLimits.NumGroups)
 		' If YMin and YMax are numeric, CStr formats them with the current culture, so the decimal
 		' separator shown follows the user's locale.
-		SetComboBoxText(PeriodCombo, StringTable.ReadString(299180), CStr(_barChart.Ex.YMin))
-		SetComboBoxText(UnitCombo, StringTable.ReadString(80813), CStr(_barChart.Ex.YMax))
+		SetComboBoxText(PeriodCombo, StringTable.ReadString(299180), CStr(_barChart.AxisLimits.YMin))
+		SetComboBoxText(UnitCombo, StringTable.ReadString(80813), CStr(_barChart.AxisLimits.YMax))
 		SetButtonEvents(RunButton)
 		SetButtonEvents(ParetoButton04)
 		SetButtonEvents(ParetoButton03)

@@ -43,9 +43,9 @@ Partial Public NotInheritable Class ParetoFrm
             Case GetShowGridCheckBox().Name : CB = GetShowGridCheckBox() : P = GetCancelButton() : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.BarS.ShowBorder) : SetCancelButton(CType(P, ButtonNC)) : SetShowGridCheckBox(CType(CB, CheckBoxNC))
             Case GetDetailCheckBox().Name : CB = GetDetailCheckBox() : P = GetSplitButton23() : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.BarS.ShowLine) : SetSplitButton23(CType(P, SplitButton)) : SetDetailCheckBox(CType(CB, CheckBoxNC))
 
-            Case GetShowCheck().Name : CB = GetShowCheck() : P = GetExportSplit() : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.PD.ShowBackgroundFrame) : SetExportSplit(CType(P, SplitButton)) : SetShowCheck(CType(CB, CheckBoxNC))
-            Case GetDetailCheck().Name : CB = GetDetailCheck() : P = GetFooterPanel3() : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.PD.ShowBackgroundFill) : SetFooterPanel2(CType(P, PanelNC)) : SetDetailCheck(CType(CB, CheckBoxNC))
-            Case GetCompareCheck().Name : CB = GetCompareCheck() : P = GetFilterPanel() : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.PD.ShowInteriorFill) : SetFilterPanel(CType(P, PanelNC)) : SetCompareCheck(CType(CB, CheckBoxNC))
+            Case GetShowCheck().Name : CB = GetShowCheck() : P = GetExportSplit() : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.PlotData.ShowBackgroundFrame) : SetExportSplit(CType(P, SplitButton)) : SetShowCheck(CType(CB, CheckBoxNC))
+            Case GetDetailCheck().Name : CB = GetDetailCheck() : P = GetFooterPanel3() : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.PlotData.ShowBackgroundFill) : SetFooterPanel2(CType(P, PanelNC)) : SetDetailCheck(CType(CB, CheckBoxNC))
+            Case GetCompareCheck().Name : CB = GetCompareCheck() : P = GetFilterPanel() : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.PlotData.ShowInteriorFill) : SetFilterPanel(CType(P, PanelNC)) : SetCompareCheck(CType(CB, CheckBoxNC))
 
             ' Axis indices 0 to 3 are used the same way for label, line, reference and major tick
             ' options.

@@ -48,19 +48,19 @@ Partial Public NotInheritable Class ParetoFrm
                 Dim N As Integer
                 ' The value depends on orientation. Axes 0 and 1 take 12 in orientation 0 and 10
                 ' otherwise. Axes 2 and 3 take the reverse, see the Button1 and Button10 cases.
-                If _barChart.PD.Orientation = 0 Then N = 12 Else N = 10
+                If _barChart.PlotData.Orientation = 0 Then N = 12 Else N = 10
                 AxisHelper.EditTextLine(0, N, StringTable.ReadString(86689), _barChart.Axis(0).Label, CInt(FormKind))
             Case Button122.Name : CurrentStep = 110
                 Dim N As Integer
-                If _barChart.PD.Orientation = 0 Then N = 12 Else N = 10
+                If _barChart.PlotData.Orientation = 0 Then N = 12 Else N = 10
                 AxisHelper.EditTextLine(1, N, StringTable.ReadString(86768), _barChart.Axis(1).Label, CInt(FormKind))
             Case Button1.Name : CurrentStep = 111
                 Dim N As Integer
-                If _barChart.PD.Orientation = 0 Then N = 10 Else N = 12
+                If _barChart.PlotData.Orientation = 0 Then N = 10 Else N = 12
                 AxisHelper.EditTextLine(2, N, StringTable.ReadString(86847), _barChart.Axis(2).Label, CInt(FormKind))
             Case Button10.Name : CurrentStep = 112
                 Dim N As Integer
-                If _barChart.PD.Orientation = 0 Then N = 10 Else N = 12
+                If _barChart.PlotData.Orientation = 0 Then N = 10 Else N = 12
                 AxisHelper.EditTextLine(3, N, StringTable.ReadString(86922), _barChart.Axis(3).Label, CInt(FormKind))
             Case Button72.Name : CurrentStep = 113
                 Dim N As Integer = 13
@@ -72,12 +72,12 @@ Partial Public NotInheritable Class ParetoFrm
                 Dim N As Integer
                 ' Reference labels of axes 2 and 3 take 13 only in orientation 0 and 3 otherwise.
                 ' Axes 0 and 1 always take 13.
-                If _barChart.PD.Orientation = 0 Then N = 13 Else N = 3
+                If _barChart.PlotData.Orientation = 0 Then N = 13 Else N = 3
                 CurrentStep = 115
                 AxisHelper.EditTextLine(2, N, StringTable.ReadString(87195), _barChart.Axis(2).Ref.Label, CInt(FormKind))
             Case Button8.Name : CurrentStep = 116
                 Dim N As Integer
-                If _barChart.PD.Orientation = 0 Then N = 13 Else N = 3
+                If _barChart.PlotData.Orientation = 0 Then N = 13 Else N = 3
                 AxisHelper.EditTextLine(3, N, StringTable.ReadString(87288), _barChart.Axis(3).Ref.Label, CInt(FormKind))
             Case Button9.Name : CurrentStep = 117
                 AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48201), _barChart.Legend.Label, CInt(FormKind))
@@ -109,13 +109,13 @@ Partial Public NotInheritable Class ParetoFrm
                 AxisHelper.EditTextFormat(ButtonNC4, _barChart.DataLabelPct, StringTable.ReadString(298149), CInt(FormKind))
             Case ButtonNC3.Name : CurrentStep = 52
                 Dim N As Integer
-                If _barChart.PD.Orientation = 0 Then N = 12 Else N = 10
+                If _barChart.PlotData.Orientation = 0 Then N = 12 Else N = 10
                 AxisHelper.EditTextLine(0, N, StringTable.ReadString(298220), _barChart.DataLabelPct, CInt(FormKind))
             Case ButtonNC2.Name : CurrentStep = 61
                 AxisHelper.EditTextFormat(ButtonNC2, _barChart.DataLabel, StringTable.ReadString(52164), CInt(FormKind))
             Case ButtonNC1.Name : CurrentStep = 62
                 Dim N As Integer
-                If _barChart.PD.Orientation = 0 Then N = 12 Else N = 10
+                If _barChart.PlotData.Orientation = 0 Then N = 12 Else N = 10
                 AxisHelper.EditTextLine(0, N, StringTable.ReadString(52229), _barChart.DataLabel, CInt(FormKind))
             Case Button15.Name : CurrentStep = 11
                 AxisHelper.EditTextFormat(Button15, _barChart.Axis(1).Ref.Label, StringTable.ReadString(49048), CInt(FormKind))

@@ -206,8 +206,8 @@ Namespace ZENDEZO
             RefreshDataList(0)
 
             'Slices
-            SetCheckBoxEnabledState(ShowLabelsCheck, ResetButton, _pieChart.PD.ShowSliceFill)
-            SetCheckBoxEnabledState(ShowPercentCheck, SaveButton, _pieChart.PD.ShowSliceBorder)
+            SetCheckBoxEnabledState(ShowLabelsCheck, ResetButton, _pieChart.PlotData.ShowSliceFill)
+            SetCheckBoxEnabledState(ShowPercentCheck, SaveButton, _pieChart.PlotData.ShowSliceBorder)
             AttachButtonClick(ResetButton)
             AttachButtonClick(SaveButton)
             AttachButtonClick(BackButton)
@@ -218,26 +218,26 @@ Namespace ZENDEZO
             SetSpinBoxValue(spnRadiusMatch, _pieChart.LegendLabelsPercents.GLab(0).TxT.ExtraRadius(0))
 
             'Background
-            SetCheckBoxEnabledState(CheckBoxSecond, PanelThird, _pieChart.PD.ShowBackgroundFrame)
-            SetCheckBoxEnabledState(CheckBoxThird, PanelSixth, _pieChart.PD.ShowBackgroundFill)
-            SetCheckBoxEnabledState(CheckBoxFourth, PanelFifth, _pieChart.PD.ShowInteriorFill)
-            InitLineGroupButton(SplitButtonFirst, _pieChart.PD.BackgroundFrame)
-            InitFillButton(btnBackgroundFillColor, _pieChart.PD.BackgroundFill)
-            InitFillButton(btnInteriorFillColor, _pieChart.PD.InteriorFill)
+            SetCheckBoxEnabledState(CheckBoxSecond, PanelThird, _pieChart.PlotData.ShowBackgroundFrame)
+            SetCheckBoxEnabledState(CheckBoxThird, PanelSixth, _pieChart.PlotData.ShowBackgroundFill)
+            SetCheckBoxEnabledState(CheckBoxFourth, PanelFifth, _pieChart.PlotData.ShowInteriorFill)
+            InitLineGroupButton(SplitButtonFirst, _pieChart.PlotData.BackgroundFrame)
+            InitFillButton(btnBackgroundFillColor, _pieChart.PlotData.BackgroundFill)
+            InitFillButton(btnInteriorFillColor, _pieChart.PlotData.InteriorFill)
 
             'Layout
-            SetSpinBoxValue(PieSizeSpin, _pieChart.PD.BackgroundTransparency)
-            SetSpinBoxValue(spnInteriorTransparency, _pieChart.PD.InteriorTransparency)
-            SetSpinBoxValue(spnGraphLayoutRight, _pieChart.PD.Margin(2))
-            SetSpinBoxValue(spnGraphLayoutLeft, _pieChart.PD.Margin(3))
-            SetSpinBoxValue(spnGraphLayoutTop, _pieChart.PD.Margin(0))
-            SetSpinBoxValue(spnGraphLayoutBottom, _pieChart.PD.Margin(1))
-            SetSpinBoxValue(LabelOffsetSpin, _pieChart.PD.DataHeight)
-            SetSpinBoxValue(ExplodeOffsetSpin, _pieChart.PD.DataWidth)
-            SetSpinBoxValue(SliceSpin, _pieChart.PD.StartAngle)
+            SetSpinBoxValue(PieSizeSpin, _pieChart.PlotData.BackgroundTransparency)
+            SetSpinBoxValue(spnInteriorTransparency, _pieChart.PlotData.InteriorTransparency)
+            SetSpinBoxValue(spnGraphLayoutRight, _pieChart.PlotData.Margin(2))
+            SetSpinBoxValue(spnGraphLayoutLeft, _pieChart.PlotData.Margin(3))
+            SetSpinBoxValue(spnGraphLayoutTop, _pieChart.PlotData.Margin(0))
+            SetSpinBoxValue(spnGraphLayoutBottom, _pieChart.PlotData.Margin(1))
+            SetSpinBoxValue(LabelOffsetSpin, _pieChart.PlotData.DataHeight)
+            SetSpinBoxValue(ExplodeOffsetSpin, _pieChart.PlotData.DataWidth)
+            SetSpinBoxValue(SliceSpin, _pieChart.PlotData.StartAngle)
 
             Dim sliceDirectionItems As String = StringTable.ReadString(314784)
-            SetComboBoxSelectedIndex(ColorCombo, sliceDirectionItems, _pieChart.PD.SliceDirection)
+            SetComboBoxSelectedIndex(ColorCombo, sliceDirectionItems, _pieChart.PlotData.SliceDirection)
             AttachButtonClick(BtnValueFormat)
             AttachButtonClick(BtnPercentFormat)
             Panel3.Enabled = False
@@ -283,17 +283,17 @@ Namespace ZENDEZO
             AttachButtonClick(ButtonSix)
 
             'General Samples
-            SetSpinBoxValue(SpinBoxSecond, _pieChart.Ex.NumGroups)
+            SetSpinBoxValue(SpinBoxSecond, _pieChart.DataLimits.NumGroups)
 
             'Fixed Range Y Axis 1 and Log Scales
             Dim rangeItems As String = StringTable.ReadString(60213)
-            SetComboBoxText(ComboBoxNinth, rangeItems, CStr(_pieChart.Ex.YMin))
-            SetComboBoxText(ComboBoxEighth, rangeItems, CStr(_pieChart.Ex.YMax))
-            SetCheckBoxChecked(CheckBoxFirst, _pieChart.Ex.YIntsOnly)
+            SetComboBoxText(ComboBoxNinth, rangeItems, CStr(_pieChart.DataLimits.YMin))
+            SetComboBoxText(ComboBoxEighth, rangeItems, CStr(_pieChart.DataLimits.YMax))
+            SetCheckBoxChecked(CheckBoxFirst, _pieChart.DataLimits.YIntsOnly)
             AttachButtonClick(ButtonFirst)
 
             If Not _isLoaded Then
-                Select Case _pieChart.Ex.Custom
+                Select Case _pieChart.DataLimits.Custom
                     Case 0
                         RadioExampleAuto.Checked = True
                         PanelNC222.Enabled = False

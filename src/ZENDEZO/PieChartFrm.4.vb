@@ -22,15 +22,15 @@ Partial Public NotInheritable Class PieChartFrm
             ' Name; Select Case runs only the first matching Case.
             Select Case cb.Name
                 Case ShowLabelsCheck.Name
-                    PlotRenderer3.ToggleControlAndFlag(ShowLabelsCheck, ResetButton, _pieChart.PD.ShowSliceFill)
+                    PlotRenderer3.ToggleControlAndFlag(ShowLabelsCheck, ResetButton, _pieChart.PlotData.ShowSliceFill)
                 Case ShowPercentCheck.Name
-                    PlotRenderer3.ToggleControlAndFlag(ShowPercentCheck, SaveButton, _pieChart.PD.ShowSliceBorder)
+                    PlotRenderer3.ToggleControlAndFlag(ShowPercentCheck, SaveButton, _pieChart.PlotData.ShowSliceBorder)
                 Case get_CheckBoxSecond.Name
-                    PlotRenderer3.ToggleControlAndFlag(get_CheckBoxSecond, get_PanelThird, _pieChart.PD.ShowBackgroundFrame)
+                    PlotRenderer3.ToggleControlAndFlag(get_CheckBoxSecond, get_PanelThird, _pieChart.PlotData.ShowBackgroundFrame)
                 Case get_CheckBoxThird.Name
-                    PlotRenderer3.ToggleControlAndFlag(get_CheckBoxThird, get_PanelSixth, _pieChart.PD.ShowBackgroundFill)
+                    PlotRenderer3.ToggleControlAndFlag(get_CheckBoxThird, get_PanelSixth, _pieChart.PlotData.ShowBackgroundFill)
                 Case get_CheckBoxFourth.Name
-                    PlotRenderer3.ToggleControlAndFlag(get_CheckBoxFourth, get_PanelFifth, _pieChart.PD.ShowInteriorFill)
+                    PlotRenderer3.ToggleControlAndFlag(get_CheckBoxFourth, get_PanelFifth, _pieChart.PlotData.ShowInteriorFill)
                 Case GetCheckBox18.Name
                     ' Axes are indexed 0 to 3, and each index has its own label, line, reference,
                     ' tick and grid checkboxes.
@@ -232,7 +232,7 @@ Partial Public NotInheritable Class PieChartFrm
                     ' Marks the Y range as changed before the integers-only flag is set from the
                     ' checkbox.
                     _exYRangeChanged = 1
-                    PlotRenderer3.SetFlagFromCheckBox(get_CheckBoxFirst, _pieChart.Ex.YIntsOnly)
+                    PlotRenderer3.SetFlagFromCheckBox(get_CheckBoxFirst, _pieChart.DataLimits.YIntsOnly)
             End Select
             ' Runs after every check change once loaded, including for a sender whose Name matches
             ' no Case.

@@ -40,19 +40,19 @@ Partial Public NotInheritable Class ProbPlotFrm
                 Case GetCheckBox03().Name
                     chk = GetCheckBox03()
                     pan = GetPanel03()
-                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.PD.ShowBackgroundFrame)
+                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.PlotData.ShowBackgroundFrame)
                     SetPanel033(CType(pan, PanelNC))
                     SetCheckBox032(CType(chk, CheckBoxNC))
                 Case GetCheckBox042().Name
                     chk = GetCheckBox042()
                     pan = GetPanel063()
-                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.PD.ShowBackgroundFill)
+                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.PlotData.ShowBackgroundFill)
                     SetPanel062(CType(pan, PanelNC))
                     SetCheckBox042(CType(chk, CheckBoxNC))
                 Case GetCheckBox05().Name
                     chk = GetCheckBox05()
                     pan = GetPanel052()
-                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.PD.ShowInteriorFill)
+                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.PlotData.ShowInteriorFill)
                     SetPanel05(CType(pan, PanelNC))
                     SetCheckBox05(CType(chk, CheckBoxNC))
                 Case GetCheckBoxControl54().Name
@@ -694,7 +694,7 @@ Partial Public NotInheritable Class ProbPlotFrm
                     chk = GetCheckBox022()
                     ' Only the flag is stored for YIntsOnly, with no control shown or hidden.
                     ' _counter15 is set just before it.
-                    PlotRenderer3.SetFlagFromCheckBox(chk, _probPlot.Ex.YIntsOnly)
+                    PlotRenderer3.SetFlagFromCheckBox(chk, _probPlot.ExLimits.YIntsOnly)
                     SetCheckBox022(CType(chk, CheckBoxNC))
             End Select
 

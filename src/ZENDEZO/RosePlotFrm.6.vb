@@ -56,7 +56,7 @@ Partial Public NotInheritable Class RosePlotFrm
         Select Case Input.SPL.GraphicsInitType
             Case 0
                 Call _rosePlot.GetGrobData()
-                Call RosePlotRenderer.BuildPlotData(_rosePlot.Ex, Input)
+                Call RosePlotRenderer.BuildPlotData(_rosePlot.Extents, Input)
                 GetButtonOrange2().Visible = True
                 GetOkButton().Text = StringTable.ReadString(44165)
 
@@ -82,7 +82,7 @@ Partial Public NotInheritable Class RosePlotFrm
                 ' the current plot data is gathered and turned into a data string first, so
                 ' GraphicsRead parses real data.
                 Call _rosePlot.GraphicsRead(Input.InString)
-                Call RosePlotRenderer.BuildPlotData(_rosePlot.Ex, Input)
+                Call RosePlotRenderer.BuildPlotData(_rosePlot.Extents, Input)
                 GetButtonOrange2().Visible = True
                 GetOkButton().Text = StringTable.ReadString(44165)
             Case 2

@@ -34,7 +34,7 @@ Partial Public NotInheritable Class RosePlotFrm
             pnl = GetLegendPanel()
             ' The checkbox state sets the stored flag and the enabled state of pnl together, so
             ' the two stay in step.
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.PD.ShowBackgroundFrame)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.PlotData.ShowBackgroundFrame)
             ' pnl and chk are passed back through their setters after the toggle. These casts need
             ' PanelNC and CheckBoxNC instances and throw otherwise.
             Call SetLegendPanel2(CType(pnl, PanelNC))
@@ -44,7 +44,7 @@ Partial Public NotInheritable Class RosePlotFrm
         ElseIf nc = GetLabelsCheckBox().Name Then
             chk = GetLabelsCheckBox()
             pnl = GetFooterPanel()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.PD.ShowBackgroundFill)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.PlotData.ShowBackgroundFill)
             Call SetFooterPanel2(CType(pnl, PanelNC))
             Call SetLabelsCheckBox(CType(chk, CheckBoxNC))
 
@@ -52,7 +52,7 @@ Partial Public NotInheritable Class RosePlotFrm
         ElseIf nc = GetAxesCheckBox().Name Then
             chk = GetAxesCheckBox()
             pnl = GetInnerPanel()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.PD.ShowInteriorFill)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.PlotData.ShowInteriorFill)
             Call SetInnerPanel(CType(pnl, PanelNC))
             Call SetAxesCheckBox(CType(chk, CheckBoxNC))
 
@@ -465,7 +465,7 @@ Partial Public NotInheritable Class RosePlotFrm
             chk = GetMainCheckBox()
             ' This stores YIntsOnly on Ex. The flag has no dependent panel, so only the stored
             ' value changes.
-            Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Ex.YIntsOnly)
+            Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Extents.YIntsOnly)
             Call SetMainCheckBox(CType(chk, CheckBoxNC))
 
             'IDs for ShowReferenceCircleCheckBox

@@ -883,30 +883,30 @@ Namespace ZENDEZO
             'Panel
             chk = GetCheckBox03()
             ctl = GetSplitButton022()
-            BindCheckBox(chk, ctl, Plot.PD.ShowBackgroundFrame)
+            BindCheckBox(chk, ctl, Plot.PlotData.ShowBackgroundFrame)
             SetSplitButton02(DirectCast(ctl, SplitButton))
             SetCheckBox033(DirectCast(chk, CheckBoxNC))
 
             chk = GetCheckBox02()
             ctl = GetPanel042()
-            BindCheckBox(chk, ctl, Plot.PD.ShowBackgroundFill)
+            BindCheckBox(chk, ctl, Plot.PlotData.ShowBackgroundFill)
             SetPanel042(DirectCast(ctl, PanelNC))
             SetCheckBox022(DirectCast(chk, CheckBoxNC))
 
             chk = GetCheckBox013()
             ctl = GetPanel023()
-            BindCheckBox(chk, ctl, Plot.PD.ShowInteriorFill)
+            BindCheckBox(chk, ctl, Plot.PlotData.ShowInteriorFill)
             SetPanel022(DirectCast(ctl, PanelNC))
             SetCheckBox01(DirectCast(chk, CheckBoxNC))
 
             splitBtn = GetSplitButton022()
-            BindLineGroupButton(splitBtn, Plot.PD.BackgroundFrame)
+            BindLineGroupButton(splitBtn, Plot.PlotData.BackgroundFrame)
             SetSplitButton02(splitBtn)
             splitBtn = GetSplitButton032()
-            BindFillSplitButton(splitBtn, Plot.PD.BackgroundFill)
+            BindFillSplitButton(splitBtn, Plot.PlotData.BackgroundFill)
             SetSplitButton03(splitBtn)
             splitBtn = GetSplitButton012()
-            BindFillSplitButton(splitBtn, Plot.PD.InteriorFill)
+            BindFillSplitButton(splitBtn, Plot.PlotData.InteriorFill)
             SetSplitButton01(splitBtn)
             ' This uses GetSplitButton2, not get_SplitButton2 from the symbol section. It takes
             ' the 45-degree fill and is stored through SetSplitButton22.
@@ -915,30 +915,30 @@ Namespace ZENDEZO
             SetSplitButton22(splitBtn)
 
             spin = GetSpinBox08()
-            BindSpinBoxValue(spin, Plot.PD.BackgroundTransparency)
+            BindSpinBoxValue(spin, Plot.PlotData.BackgroundTransparency)
             SetSpinBox08(spin)
             spin = GetSpinBox07()
-            BindSpinBoxValue(spin, Plot.PD.InteriorTransparency)
+            BindSpinBoxValue(spin, Plot.PlotData.InteriorTransparency)
             SetSpinBox07(spin)
             spin = GetSpinBox14()
             ' The panel margins are bound in the order 3, 2, 0, 1. Each spin stays tied to its
             ' index, not to its place in this list.
-            BindSpinBoxValue(spin, Plot.PD.Margin(3))
+            BindSpinBoxValue(spin, Plot.PlotData.Margin(3))
             SetSpinBox14(spin)
             spin = GetSpinBox13()
-            BindSpinBoxValue(spin, Plot.PD.Margin(2))
+            BindSpinBoxValue(spin, Plot.PlotData.Margin(2))
             SetSpinBox13(spin)
             spin = GetSpinBox122()
-            BindSpinBoxValue(spin, Plot.PD.Margin(0))
+            BindSpinBoxValue(spin, Plot.PlotData.Margin(0))
             SetSpinBox12(spin)
             spin = GetSpinBox11()
-            BindSpinBoxValue(spin, Plot.PD.Margin(1))
+            BindSpinBoxValue(spin, Plot.PlotData.Margin(1))
             SetSpinBox11(spin)
             spin = GetSpinBox09()
-            BindSpinBoxValue(spin, Plot.PD.DataHeight)
+            BindSpinBoxValue(spin, Plot.PlotData.DataHeight)
             SetSpinBox09(spin)
             spin = GetSpinBox10()
-            BindSpinBoxValue(spin, Plot.PD.DataWidth)
+            BindSpinBoxValue(spin, Plot.PlotData.DataWidth)
             SetSpinBox10(spin)
 
             ' These five panels start disabled on every call, whatever the plot settings read
@@ -1113,10 +1113,10 @@ Namespace ZENDEZO
 
             'Example data
             spin = get_SpinBox()
-            BindSpinBoxValue(spin, Plot.Ex.NumGroups)
+            BindSpinBoxValue(spin, Plot.Limits.NumGroups)
             set_SpinBox(spin)
             spin = GetSpinBoxFirst()
-            BindSpinBoxValue(spin, Plot.Ex.NumPointsPerGroup)
+            BindSpinBoxValue(spin, Plot.Limits.NumPointsPerGroup)
             SetSpinBoxFirst(spin)
 
             Dim exampleRangeItems As String = StringTable.ReadString(60213)
@@ -1124,35 +1124,35 @@ Namespace ZENDEZO
             ' CStr formats with the current culture, so a stored 0.5 becomes "0.5" or "0,5"
             ' depending on the system's decimal separator. Anything that parses these combos back
             ' into Plot.Ex has to use the same culture.
-            SetComboText(cbo2, exampleRangeItems, CStr(Plot.Ex.XMin))
+            SetComboText(cbo2, exampleRangeItems, CStr(Plot.Limits.XMin))
             SetComboBoxThirteenth(cbo2)
             cbo2 = GetComboBoxTwelfth()
-            SetComboText(cbo2, exampleRangeItems, CStr(Plot.Ex.XMax))
+            SetComboText(cbo2, exampleRangeItems, CStr(Plot.Limits.XMax))
             ' All six example range combos share one item string and are filled from the stored
             ' numbers converted to text.
             SetComboBoxTwelfth(cbo2)
             cbo2 = GetLegendComboBox()
-            SetComboText(cbo2, exampleRangeItems, CStr(Plot.Ex.YMin))
+            SetComboText(cbo2, exampleRangeItems, CStr(Plot.Limits.YMin))
             SetLegendComboBox(cbo2)
             cbo2 = GetAxisComboBox()
-            SetComboText(cbo2, exampleRangeItems, CStr(Plot.Ex.YMax))
+            SetComboText(cbo2, exampleRangeItems, CStr(Plot.Limits.YMax))
             SetAxisComboBox(cbo2)
             cbo2 = GetComboBox022()
-            SetComboText(cbo2, exampleRangeItems, CStr(Plot.Ex.ZMin))
+            SetComboText(cbo2, exampleRangeItems, CStr(Plot.Limits.ZMin))
             SetComboBox02(cbo2)
             cbo2 = GetComboBox032()
-            SetComboText(cbo2, exampleRangeItems, CStr(Plot.Ex.ZMax))
+            SetComboText(cbo2, exampleRangeItems, CStr(Plot.Limits.ZMax))
             SetComboBoxSlot1(cbo2)
 
             chk = GetCheckBoxFirst()
             ' The three integer-only flags are bound without a paired control.
-            BindCheckBox(chk, Plot.Ex.XIntsOnly)
+            BindCheckBox(chk, Plot.Limits.XIntsOnly)
             SetCheckBoxFirst(DirectCast(chk, CheckBoxNC))
             chk = GetCheckBoxSecond()
-            BindCheckBox(chk, Plot.Ex.YIntsOnly)
+            BindCheckBox(chk, Plot.Limits.YIntsOnly)
             SetCheckBoxSecond(DirectCast(chk, CheckBoxNC))
             chk = GetCheckBox04()
-            BindCheckBox(chk, Plot.Ex.ZIntsOnly)
+            BindCheckBox(chk, Plot.Limits.ZIntsOnly)
             SetCheckBox043(DirectCast(chk, CheckBoxNC))
 
             btn = GetPrimaryButton()

@@ -77,11 +77,11 @@ Namespace ZENDEZO
                         .ShiftH(.LayType) = CInt(get_SpinBox3().Value)
                     End With
                 Case GetSpinBox10().Name
-                    Plot.PD.DataWidth = CInt(GetSpinBox10().Value)
+                    Plot.PlotData.DataWidth = CInt(GetSpinBox10().Value)
                     ' _flag8 is set only when data width or height changes.
                     _flag8 = True
                 Case GetSpinBox09().Name
-                    Plot.PD.DataHeight = CInt(GetSpinBox09().Value)
+                    Plot.PlotData.DataHeight = CInt(GetSpinBox09().Value)
                     _flag8 = True
                 Case GetSpinBox042().Name
                     ' Each margin spin box writes one fixed index. The indices are not in case
@@ -140,26 +140,26 @@ Namespace ZENDEZO
                 Case GetSpinE().Name
                     Plot.Legend.ValueLabels2(_vertLabIndex(GetCheckedListBoxNc3().SelectedIndex + 1)).Length = CInt(GetSpinE().Value)
                 Case GetSpinBox14().Name
-                    Plot.PD.Margin(3) = CInt(GetSpinBox14().Value)
+                    Plot.PlotData.Margin(3) = CInt(GetSpinBox14().Value)
                 Case GetSpinBox13().Name
-                    Plot.PD.Margin(2) = CInt(GetSpinBox13().Value)
+                    Plot.PlotData.Margin(2) = CInt(GetSpinBox13().Value)
                 Case GetSpinBox122().Name
-                    Plot.PD.Margin(0) = CInt(GetSpinBox122().Value)
+                    Plot.PlotData.Margin(0) = CInt(GetSpinBox122().Value)
                 Case GetSpinBox11().Name
-                    Plot.PD.Margin(1) = CInt(GetSpinBox11().Value)
+                    Plot.PlotData.Margin(1) = CInt(GetSpinBox11().Value)
                 Case GetSpinBox08().Name
-                    Plot.PD.BackgroundTransparency = CInt(GetSpinBox08().Value)
+                    Plot.PlotData.BackgroundTransparency = CInt(GetSpinBox08().Value)
                 Case GetSpinBox07().Name
-                    Plot.PD.InteriorTransparency = CInt(GetSpinBox07().Value)
+                    Plot.PlotData.InteriorTransparency = CInt(GetSpinBox07().Value)
                 Case GetSpinBoxNc().Name
                     Plot.Legend.Transparency = CInt(GetSpinBoxNc().Value)
                 Case get_SpinBox().Name
                     ' _extentDirty is set for both the group count and the points-per-group count.
                     _extentDirty = 1
-                    Plot.Ex.NumGroups = CInt(get_SpinBox().Value)
+                    Plot.Limits.NumGroups = CInt(get_SpinBox().Value)
                 Case GetSpinBoxFirst().Name
                     _extentDirty = 1
-                    Plot.Ex.NumPointsPerGroup = CInt(GetSpinBoxFirst().Value)
+                    Plot.Limits.NumPointsPerGroup = CInt(GetSpinBoxFirst().Value)
                 Case GetSpinBoxNC60().Name
                     Plot.Wall(0).Transparency = CInt(GetSpinBoxNC60().Value)
                 Case GetSpinBoxNC58().Name

@@ -21,7 +21,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
     Private WithEvents shapeContainer2 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
 
     Private Sub ApplyPlotSubTypeSettings()
-        Select Case InputModel.SPL.PlotSubType
+        Select Case InputModel.PlotParams.PlotSubType
             Case 3
                 _textB = StringTable.ReadString(46208)
                 _textC = StringTable.ReadString(46311)
@@ -52,13 +52,13 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         Dim CheckBoxNC8 As RenlevoControls.CheckBoxNC
 
         _loadState = 1
-        InputModel.SPL.Formtype = FormType
+        InputModel.PlotParams.Formtype = FormType
 
         Cursor.Current = Cursors.WaitCursor
 
         GetCheckBox034.Checked = GlobalSettings.ShowYAxis
         RunButton.Visible = (GlobalSettings.CurrentProjectInfo.VersionType = Licensing.myLicense.Test)
-        Select Case InputModel.SPL.GraphicsInitType
+        Select Case InputModel.PlotParams.GraphicsInitType
             Case 1
                 CurveFitting.UniqueNameCounter = CurveFitting.UniqueNameCounter + 1
                 CheckBoxNC8 = GridCheckBox
@@ -109,7 +109,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
                 OrangeButtonG.Visible = True
                 GetButton102.Text = StringTable.ReadString(76433)
         End Select
-        AxisHelper.ChangeLabelOrientation(SurfacePlot.Axis, InputModel.SPL.Labels)
+        AxisHelper.ChangeLabelOrientation(SurfacePlot.Axis, InputModel.PlotParams.Labels)
         ' This must follow the Select, because it copies the button visibility chosen there.
         TopHeadingLine.Visible = OrangeButtonG.Visible
         _statusText = StringTable.ReadString(47414)
@@ -143,13 +143,13 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         RefreshPlot(False)
 
         ChartControl.Refresh()
-        ChartBuilder.FitChartToContent(SurfacePlot.PD, SurfacePlot.Legend, SurfacePlot.PlotWidth, SurfacePlot.PlotHeight, ChartControl, True)
+        ChartBuilder.FitChartToContent(SurfacePlot.PlotData, SurfacePlot.Legend, SurfacePlot.PlotWidth, SurfacePlot.PlotHeight, ChartControl, True)
         ChartHelpers.ApplyChartDock(GlobalSettings.ShowYAxis, ChartControl, False, 0)
         CurveFitting.AddVideoMenuItems(GraphPanel, OrangeButton, HelpMenuItem)
 
         ' The companion display is filled and shown only when LegendColumns is exactly 1.
         If GlobalSettings.LegendColumns = 1 Then
-            ChartBuilder.FitChartToContent(SurfacePlot.PD, SurfacePlot.Legend, SurfacePlot.PlotWidth, SurfacePlot.PlotHeight, AppHost.Forms.GetMetaDisplay3DForm.ChartView, True)
+            ChartBuilder.FitChartToContent(SurfacePlot.PlotData, SurfacePlot.Legend, SurfacePlot.PlotWidth, SurfacePlot.PlotHeight, AppHost.Forms.GetMetaDisplay3DForm.ChartView, True)
             ChartHelpers.ApplyChartDock(GetCheckBox034.Checked, AppHost.Forms.GetMetaDisplay3DForm.ChartView, False, 0)
             AppHost.Forms.GetMetaDisplay3DForm._formType = FormType
             AppHost.Forms.GetMetaDisplay3DForm.CurrentView = SurfacePlot.Layout3D.Clone
@@ -175,9 +175,9 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 
         ' The image file is deleted only when IsEmptyName returns nonzero and _countC is 0. In
         ' every other case the file stays on disk.
-        If PathHelper.IsEmptyName(InputModel.SPL.MetaFileName) <> 0 Then
+        If PathHelper.IsEmptyName(InputModel.PlotParams.MetaFileName) <> 0 Then
             If _countC = 0 Then
-                PathHelper.DeleteFile(InputModel.SPL.MetaFileName) ' REMOVE THIS FILE AFTER IT IS DISPLAYED
+                PathHelper.DeleteFile(InputModel.PlotParams.MetaFileName) ' REMOVE THIS FILE AFTER IT IS DISPLAYED
             End If
         End If
 

@@ -196,13 +196,13 @@ Partial Public Class SurfacePlot3DFrm
 
 			'Frames
 			Case Check03.Name
-				PlotRenderer3.ToggleControlAndFlag(Check03, Split02, SurfacePlot.PD.ShowBackgroundFrame)
+				PlotRenderer3.ToggleControlAndFlag(Check03, Split02, SurfacePlot.PlotData.ShowBackgroundFrame)
 
 			Case Check02.Name
-				PlotRenderer3.ToggleControlAndFlag(Check02, Panel043, SurfacePlot.PD.ShowBackgroundFill)
+				PlotRenderer3.ToggleControlAndFlag(Check02, Panel043, SurfacePlot.PlotData.ShowBackgroundFill)
 
 			Case Check01.Name
-				PlotRenderer3.ToggleControlAndFlag(Check01, Panel023, SurfacePlot.PD.ShowInteriorFill)
+				PlotRenderer3.ToggleControlAndFlag(Check01, Panel023, SurfacePlot.PlotData.ShowInteriorFill)
 
 			'Show Labels
 			Case CheckBox14.Name
@@ -435,15 +435,15 @@ Partial Public Class SurfacePlot3DFrm
 				' _numPointsFlag is set to 1 on every change to an integer-only box, whether it
 				' was ticked or unticked, and before the flag itself changes.
 				_numPointsFlag = 1
-				PlotRenderer3.SetFlagFromCheckBox(CheckBox013, SurfacePlot.Ex.XIntsOnly)
+				PlotRenderer3.SetFlagFromCheckBox(CheckBox013, SurfacePlot.ContourLimits.XIntsOnly)
 
 			Case CheckBox024.Name
 				_numPointsFlag = 1
-				PlotRenderer3.SetFlagFromCheckBox(CheckBox024, SurfacePlot.Ex.YIntsOnly)
+				PlotRenderer3.SetFlagFromCheckBox(CheckBox024, SurfacePlot.ContourLimits.YIntsOnly)
 
 			Case Check04.Name
 				_numPointsFlag = 1
-				PlotRenderer3.SetFlagFromCheckBox(Check04, SurfacePlot.Ex.ZIntsOnly)
+				PlotRenderer3.SetFlagFromCheckBox(Check04, SurfacePlot.ContourLimits.ZIntsOnly)
 		End Select
 
 		' Every path that passes the _eventsEnabled guard ends here, so each handled change, or
