@@ -26,8 +26,8 @@ Partial Friend NotInheritable Class ErrorBarPlotBuilder
             ErrorCode = Options.IR(ScanIndex, ScanIndex) : RowIndex = Options.IC(ScanIndex, ScanIndex)
             ' The N > 1 test keeps N - 1 from being zero. For example, an entry of 18 with N = 10
             ' gives Sqrt(18 / 9) ≈ 1.414.
-            If Options.Mat.AX(ErrorCode, RowIndex) > 0 And Options.N > 1 Then
-                _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Math.Abs(Options.Mat.AX(ErrorCode, RowIndex) / (Options.N - 1))), Options.Fmt(9))
+            If Options.Mat.ScaledMatrix(ErrorCode, RowIndex) > 0 And Options.N > 1 Then
+                _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Math.Abs(Options.Mat.ScaledMatrix(ErrorCode, RowIndex) / (Options.N - 1))), Options.Fmt(9))
             Else
                 ' -1.7E+308 is the missing-value sentinel used throughout both tables.
                 _rowValues(4) = -1.7E+308

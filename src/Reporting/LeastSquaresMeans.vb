@@ -139,14 +139,14 @@ Friend Module LeastSquaresMeans
                 Term = Obs.Xd(j1) - MR.Mat.Mean(j1)
                 For k2 As Integer = 1 To MR.NAX
                     i1 = MR.Indices(k2)
-                    Term2 = (Obs.Xd(i1) - MR.Mat.Mean(i1)) * MR.Mat.C(MR.IR(j1, i1), MR.IC(j1, i1))
+                    Term2 = (Obs.Xd(i1) - MR.Mat.Mean(i1)) * MR.Mat.ConstraintMatrix(MR.IR(j1, i1), MR.IC(j1, i1))
                     VarSum += Term * Term2
                 Next k2
             Else
                 Term = Obs.Xd(j1)
                 For k2 As Integer = 1 To MR.NAX
                     i1 = MR.Indices(k2)
-                    Term2 = Obs.Xd(i1) * MR.Mat.C(MR.IR(j1, i1), MR.IC(j1, i1))
+                    Term2 = Obs.Xd(i1) * MR.Mat.ConstraintMatrix(MR.IR(j1, i1), MR.IC(j1, i1))
                     VarSum += Term * Term2
                 Next k2
             End If

@@ -1456,9 +1456,9 @@ Module ModelBuilder2
             ' With an intercept the total sum of squares is corrected for the mean. Without one it
             ' is uncorrected: SumWeights * mean^2 + corrected SS. For example, mean 3, weight 10
             ' and corrected SS 40 give 130.
-            reg.SSTotal = reg.Mat.AX(reg.NNr, reg.NNc)
+            reg.SSTotal = reg.Mat.ScaledMatrix(reg.NNr, reg.NNc)
         Else
-            reg.SSTotal = reg.SumWeights * reg.Mat.Mean(reg.MCY) * reg.Mat.Mean(reg.MCY) + reg.Mat.AX(reg.NNr, reg.NNc)
+            reg.SSTotal = reg.SumWeights * reg.Mat.Mean(reg.MCY) * reg.Mat.Mean(reg.MCY) + reg.Mat.ScaledMatrix(reg.NNr, reg.NNc)
         End If
         If reg.Mdl.NoInt = 0 Then
             ReDim influenceObs.Xd(reg.MCY)
@@ -1506,20 +1506,20 @@ Module ModelBuilder2
             col = reg.IC(coef, coef)
             yRow = reg.IR(reg.MCY, coef)
             yCol = reg.IC(reg.MCY, coef)
-            If reg.Mat.C(rowIdx, col) <= GlobalSettings.ChartScale Then
+            If reg.Mat.ConstraintMatrix(rowIdx, col) <= GlobalSettings.ChartScale Then
                 invDiag = 0.0#
                 reg.ZWarn = 1
             Else
-                invDiag = reg.Mat.C(rowIdx, col)
+                invDiag = reg.Mat.ConstraintMatrix(rowIdx, col)
             End If
             reg.Mat.InvDiag(coef) = invDiag
-            If reg.Mat.A(rowIdx, col) <= GlobalSettings.ChartScale Then
+            If reg.Mat.DataMatrix(rowIdx, col) <= GlobalSettings.ChartScale Then
                 diagA = 0.0#
                 reg.ZWarn = 1
             Else
-                diagA = reg.Mat.A(rowIdx, col)
+                diagA = reg.Mat.DataMatrix(rowIdx, col)
             End If
-            If diagA > 0 Then reg.SSModel = reg.SSModel + reg.Mat.A(yRow, yCol) * reg.Mat.A(yRow, yCol) / diagA
+            If diagA > 0 Then reg.SSModel = reg.SSModel + reg.Mat.DataMatrix(yRow, yCol) * reg.Mat.DataMatrix(yRow, yCol) / diagA
             If reg.Si <= GlobalSettings.ChartScale Then
                 reg.Si = 0.0#
                 reg.ZWarn = 1
@@ -1535,7 +1535,7 @@ Module ModelBuilder2
             End If
             ' Variance inflation factor: the corrected sum of squares of this predictor times its
             ' inverse diagonal element.
-            reg.Mat.vif(coef) = reg.Mat.AX(rowIdx, col) * invDiag
+            reg.Mat.VarianceInflation(coef) = reg.Mat.ScaledMatrix(rowIdx, col) * invDiag
             reg.Mat.LastSS(coef) = lastSS
             reg.Mat.SeBeta(coef) = Math.Sqrt(Math.Abs(reg.Si * invDiag))
             If reg.Si > GlobalSettings.ChartScale Then
@@ -1554,29 +1554,29 @@ Module ModelBuilder2
             reg.Mat.IncSeqSS(coef) = 0.0#
             If diagA > GlobalSettings.ChartScale Then
                 If reg.Mdl.NoInt = 0 Then
-                    totalSS = reg.Mat.AX(reg.NNr, reg.NNc)
+                    totalSS = reg.Mat.ScaledMatrix(reg.NNr, reg.NNc)
                 Else
-                    totalSS = reg.SumWeights * reg.Mat.Mean(reg.MCY) * reg.Mat.Mean(reg.MCY) + reg.Mat.AX(reg.NNr, reg.NNc)
+                    totalSS = reg.SumWeights * reg.Mat.Mean(reg.MCY) * reg.Mat.Mean(reg.MCY) + reg.Mat.ScaledMatrix(reg.NNr, reg.NNc)
                 End If
                 If totalSS > GlobalSettings.ChartScale Then
                     ' Sequential sum of squares added by this coefficient, in entry order. Sqr2
                     ' keeps the running R-squared after each one, and the final sum becomes
                     ' RSquare.
-                    reg.Mat.IncSeqSS(coef) = reg.Mat.A(yRow, yCol) * reg.Mat.A(yRow, yCol) / diagA
+                    reg.Mat.IncSeqSS(coef) = reg.Mat.DataMatrix(yRow, yCol) * reg.Mat.DataMatrix(yRow, yCol) / diagA
                     If reg.Mat.IncSeqSS(coef) < GlobalSettings.ChartScale Then reg.Mat.IncSeqSS(coef) = 0.0#
                     totalSS = reg.Mat.IncSeqSS(coef) / totalSS
                     rSquareSum = rSquareSum + totalSS
-                    reg.Mat.Sqr2(coef) = rSquareSum
+                    reg.Mat.SquaredR2(coef) = rSquareSum
                 End If
             End If
             If reg.Mdl.NoInt = 0 Then
-                sxx = reg.Mat.AX(rowIdx, col)
-                syy = reg.Mat.AX(reg.NNr, reg.NNc)
+                sxx = reg.Mat.ScaledMatrix(rowIdx, col)
+                syy = reg.Mat.ScaledMatrix(reg.NNr, reg.NNc)
             Else
                 ' Without an intercept, the sums of squares and cross products are made
                 ' uncorrected by adding back SumWeights times the product of the means.
-                sxx = reg.SumWeights * reg.Mat.Mean(coef) * reg.Mat.Mean(coef) + reg.Mat.AX(rowIdx, col)
-                syy = reg.SumWeights * reg.Mat.Mean(reg.MCY) * reg.Mat.Mean(reg.MCY) + reg.Mat.AX(reg.NNr, reg.NNc)
+                sxx = reg.SumWeights * reg.Mat.Mean(coef) * reg.Mat.Mean(coef) + reg.Mat.ScaledMatrix(rowIdx, col)
+                syy = reg.SumWeights * reg.Mat.Mean(reg.MCY) * reg.Mat.Mean(reg.MCY) + reg.Mat.ScaledMatrix(reg.NNr, reg.NNc)
             End If
             If Math.Abs(sxx) < GlobalSettings.ChartScale Then
                 sxx = 0.0#
@@ -1589,25 +1589,25 @@ Module ModelBuilder2
             denominator = sxx * syy
             If denominator <> 0 Then
                 If reg.Mdl.NoInt = 0 Then
-                    work = reg.Mat.AX(yRow, yCol)
+                    work = reg.Mat.ScaledMatrix(yRow, yCol)
                 Else
-                    work = reg.SumWeights * reg.Mat.Mean(coef) * reg.Mat.Mean(reg.MCY) + reg.Mat.AX(yRow, yCol)
+                    work = reg.SumWeights * reg.Mat.Mean(coef) * reg.Mat.Mean(reg.MCY) + reg.Mat.ScaledMatrix(yRow, yCol)
                 End If
                 ' Simple correlation r = Sxy / sqrt(Sxx * Syy). It is skipped, and keeps its
                 ' previous value, when either sum of squares was zeroed.
                 reg.Mat.SimpleCorr(coef) = work / Math.Sqrt(denominator)
-                reg.Mat.Smpr2(coef) = reg.Mat.SimpleCorr(coef) * reg.Mat.SimpleCorr(coef)
+                reg.Mat.SamplePartialR2(coef) = reg.Mat.SimpleCorr(coef) * reg.Mat.SimpleCorr(coef)
             End If
             If reg.Mdl.NoInt = 0 Then
-                totalSS2 = reg.Mat.AX(reg.NNr, reg.NNc)
+                totalSS2 = reg.Mat.ScaledMatrix(reg.NNr, reg.NNc)
             Else
-                totalSS2 = reg.SumWeights * reg.Mat.Mean(reg.MCY) * reg.Mat.Mean(reg.MCY) + reg.Mat.AX(reg.NNr, reg.NNc)
+                totalSS2 = reg.SumWeights * reg.Mat.Mean(reg.MCY) * reg.Mat.Mean(reg.MCY) + reg.Mat.ScaledMatrix(reg.NNr, reg.NNc)
             End If
             If Math.Abs(totalSS2) > GlobalSettings.ChartScale Then
                 If reg.Mdl.NoInt = 0 Then
-                    work = reg.Mat.AX(rowIdx, col) / totalSS2
+                    work = reg.Mat.ScaledMatrix(rowIdx, col) / totalSS2
                 Else
-                    work = (reg.SumWeights * reg.Mat.Mean(coef) * reg.Mat.Mean(coef) + reg.Mat.AX(rowIdx, col)) / totalSS2
+                    work = (reg.SumWeights * reg.Mat.Mean(coef) * reg.Mat.Mean(coef) + reg.Mat.ScaledMatrix(rowIdx, col)) / totalSS2
                 End If
                 ' Standardized coefficient = beta * sqrt(Sxx / Syy).
                 stdBeta = reg.Mat.Beta(coef) * Math.Sqrt(work)
@@ -1628,11 +1628,11 @@ Module ModelBuilder2
             coef = reg.Indices(k)
             rowIdx = reg.IR(coef, coef)
             col = reg.IC(coef, coef)
-            If reg.Mat.C(rowIdx, col) <= GlobalSettings.ChartScale Then
+            If reg.Mat.ConstraintMatrix(rowIdx, col) <= GlobalSettings.ChartScale Then
                 lastSS = 0.0#
                 reg.ZWarn = 1
             Else
-                lastSS = reg.Mat.Beta(coef) * reg.Mat.Beta(coef) / reg.Mat.C(rowIdx, col)
+                lastSS = reg.Mat.Beta(coef) * reg.Mat.Beta(coef) / reg.Mat.ConstraintMatrix(rowIdx, col)
             End If
             If reg.SSTotal > GlobalSettings.ChartScale Then
                 ' Partial R-squared = (lastSS / SSTotal) / (1 - R^2 + lastSS / SSTotal). For
@@ -1655,7 +1655,7 @@ Module ModelBuilder2
             End If
         Next k
         ChartHelpers.PollForCancel()
-        reg.SSError = reg.Mat.A(reg.NNr, reg.NNc)
+        reg.SSError = reg.Mat.DataMatrix(reg.NNr, reg.NNc)
         reg.MSError = reg.Si
         reg.RootMSE = Math.Sqrt(reg.Si)
         reg.MSModel = reg.SSModel / reg.NAX

@@ -114,8 +114,8 @@ Namespace Reporting
                 ColumnCount = _model.IC(_currentIndex, _currentIndex)
                 ' Standard deviation is sqrt(AX/(N-1)), e.g. AX=36, N=10 gives 2. It needs a
                 ' positive entry and N>1.
-                If _model.Mat.AX(Group, ColumnCount) > 0 And _model.N > 1 Then
-                    _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Math.Abs(_model.Mat.AX(Group, ColumnCount) / (_model.N - 1))), _model.Fmt(9))
+                If _model.Mat.ScaledMatrix(Group, ColumnCount) > 0 And _model.N > 1 Then
+                    _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Math.Abs(_model.Mat.ScaledMatrix(Group, ColumnCount) / (_model.N - 1))), _model.Fmt(9))
                 Else
                     ' Otherwise a large negative number goes in place of a formatted string.
                     _rowValues(4) = -1.7E+308

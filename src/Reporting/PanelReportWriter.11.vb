@@ -168,7 +168,7 @@ Partial Friend NotInheritable Class PanelReportWriter
                         ' Degree with its percentage row.
                         Grid(Degree, 1) = _model.Mat.CorrEv(Degree)
                     Else
-                        Grid(Degree, 1) = _model.Mat.AxxEv(Degree)
+                        Grid(Degree, 1) = _model.Mat.CrossProductEigenvalues(Degree)
                     End If
                     ' Each predictor's variance is split over the eigenvalues as component squared
                     ' over eigenvalue, and Distance is the total. Eigenvalues that are zero or
@@ -180,8 +180,8 @@ Partial Friend NotInheritable Class PanelReportWriter
                             If _model.Mat.CorrEv(PageIndex) > 0 Then
                                 Distance = Distance + (_model.Mat.CorrEvC(Degree, PageIndex) ^ 2) / _model.Mat.CorrEv(PageIndex)
                             End If
-                        ElseIf _model.Mat.AxxEv(PageIndex) > 0 Then
-                            Distance = Distance + (_model.Mat.AxxEvC(Degree, PageIndex) ^ 2) / _model.Mat.AxxEv(PageIndex)
+                        ElseIf _model.Mat.CrossProductEigenvalues(PageIndex) > 0 Then
+                            Distance = Distance + (_model.Mat.CrossProductEigenvectors(Degree, PageIndex) ^ 2) / _model.Mat.CrossProductEigenvalues(PageIndex)
                         End If
                     Next
                     For PageIndex = 1 To LastIndex
@@ -194,8 +194,8 @@ Partial Friend NotInheritable Class PanelReportWriter
                                     ' eigenvalues that are not positive keep the 0 from the ReDim.
                                     Grid(PageIndex, Degree + MatrixPrinter.FixedColumn) = ((_model.Mat.CorrEvC(Degree, PageIndex) ^ 2 / _model.Mat.CorrEv(PageIndex)) / Distance) * 100
                                 End If
-                            ElseIf _model.Mat.AxxEv(PageIndex) > 0 Then
-                                Grid(PageIndex, Degree + MatrixPrinter.FixedColumn) = ((_model.Mat.AxxEvC(Degree, PageIndex) ^ 2 / _model.Mat.AxxEv(PageIndex)) / Distance) * 100
+                            ElseIf _model.Mat.CrossProductEigenvalues(PageIndex) > 0 Then
+                                Grid(PageIndex, Degree + MatrixPrinter.FixedColumn) = ((_model.Mat.CrossProductEigenvectors(Degree, PageIndex) ^ 2 / _model.Mat.CrossProductEigenvalues(PageIndex)) / Distance) * 100
                             End If
                         Else
                             ' When no positive eigenvalue contributes, the whole column is zero

@@ -47,10 +47,10 @@ Partial Friend NotInheritable Class PanelReportWriter
                         _rowValues(4) = ListSamples.FormatNumberValue((_model.NAX - 1) + _model.Mat.TvBeta(_currentIndex) * _model.Mat.TvBeta(_currentIndex), _model.Fmt(12))
                     End If
                     _rowValues(5) = ListSamples.FormatNumberValue(_model.Mat.TpBeta(_currentIndex), _model.Fmt(8))
-                    If _model.Mat.vif(_currentIndex) > 0 Then
+                    If _model.Mat.VarianceInflation(_currentIndex) > 0 Then
                         ' 1 - 1/VIF turns the variance inflation factor back into R-squared. For
                         ' example, VIF = 4 gives 0.75. The guard above prevents division by zero.
-                        _rowValues(6) = ListSamples.FormatNumberValue(1 - 1 / _model.Mat.vif(_currentIndex), _model.Fmt(8))
+                        _rowValues(6) = ListSamples.FormatNumberValue(1 - 1 / _model.Mat.VarianceInflation(_currentIndex), _model.Fmt(8))
                     End If
                 End If
             End If
@@ -118,7 +118,7 @@ Partial Friend NotInheritable Class PanelReportWriter
             If ReportMode = 1 Then
                 Zoom += _model.Mat.CorrEv(_currentIndex)
             Else
-                Zoom += _model.Mat.AxxEv(_currentIndex)
+                Zoom += _model.Mat.CrossProductEigenvalues(_currentIndex)
             End If
         Next _currentIndex
         Baseline = 0
@@ -130,7 +130,7 @@ Partial Friend NotInheritable Class PanelReportWriter
             If ReportMode = 1 Then
                 Grid(_currentIndex, 1) = _model.Mat.CorrEv(_currentIndex)
             Else
-                Grid(_currentIndex, 1) = _model.Mat.AxxEv(_currentIndex)
+                Grid(_currentIndex, 1) = _model.Mat.CrossProductEigenvalues(_currentIndex)
             End If
             ' If the sum is not positive, the percentage and cumulative columns stay at zero from
             ' the ReDim.

@@ -165,12 +165,12 @@ Namespace Reporting
                 ' and 4 blank rather than showing the previous predictor's values.
                 ReDim _rowValues(6)
                 _rowValues(1) = _model.Mdl.XLab(_currentIndex)
-                _rowValues(2) = ListSamples.FormatNumberValue(_model.Mat.vif(_currentIndex), _model.Fmt(8))
+                _rowValues(2) = ListSamples.FormatNumberValue(_model.Mat.VarianceInflation(_currentIndex), _model.Fmt(8))
                 ' This guards the division by VIF. For example, a VIF of 4 gives an R-squared of 1
                 ' - 1/4 = 0.75 and a tolerance of 0.25.
-                If _model.Mat.vif(_currentIndex) > 0 Then
-                    _rowValues(3) = ListSamples.FormatNumberValue(1 - 1 / _model.Mat.vif(_currentIndex), _model.Fmt(2))
-                    _rowValues(4) = ListSamples.FormatNumberValue(1 - (1 - 1 / _model.Mat.vif(_currentIndex)), _model.Fmt(2))
+                If _model.Mat.VarianceInflation(_currentIndex) > 0 Then
+                    _rowValues(3) = ListSamples.FormatNumberValue(1 - 1 / _model.Mat.VarianceInflation(_currentIndex), _model.Fmt(2))
+                    _rowValues(4) = ListSamples.FormatNumberValue(1 - (1 - 1 / _model.Mat.VarianceInflation(_currentIndex)), _model.Fmt(2))
                 End If
                 _rowValues(5) = ListSamples.FormatNumberValue(_model.Mat.InvDiag(_currentIndex), _model.Fmt(13))
                 ' Five columns are written from slots 1 to 5. Slot 0 of the row array is left

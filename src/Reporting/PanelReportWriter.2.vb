@@ -195,7 +195,7 @@ Namespace Reporting
                     If (GlobalSettings.CurrentProcDataStorage.IsEnabled(17)) Then
                         For _currentIndex = 1 To _model.NAX + Math.Abs(_model.Mdl.Intercept)
                             For Sequence = 1 To _model.NAX + Math.Abs(_model.Mdl.Intercept)
-                                Call ProcDataHelpers.StoreDouble(_model.Mat.XXI(_currentIndex, Sequence), Sequence, 17, _currentIndex - 1)
+                                Call ProcDataHelpers.StoreDouble(_model.Mat.PredictorInverse(_currentIndex, Sequence), Sequence, 17, _currentIndex - 1)
                             Next
                         Next
                     End If
@@ -203,7 +203,7 @@ Namespace Reporting
                         For _currentIndex = 1 To _model.NAX + Math.Abs(_model.Mdl.Intercept)
                             For Sequence = 1 To _model.NAX + Math.Abs(_model.Mdl.Intercept)
                                 If (_model.MSE >= 0.0) Then
-                                    Call ProcDataHelpers.StoreDouble(_model.Mat.XXI(_currentIndex, Sequence) * _model.MSE, Sequence, 18, _currentIndex - 1)
+                                    Call ProcDataHelpers.StoreDouble(_model.Mat.PredictorInverse(_currentIndex, Sequence) * _model.MSE, Sequence, 18, _currentIndex - 1)
                                 Else
                                     Call ProcDataHelpers.StoreDouble(-1.7E+308, Sequence, 18, _currentIndex - 1)
                                 End If

@@ -50,10 +50,10 @@ Partial Friend NotInheritable Class PanelReportWriter
             ' If a degree of freedom is not positive or R-squared reaches 1, the -1.7E+308 values
             ' set above are kept and formatted into the row.
             If MarginRight > 0 AndAlso MaxValue > 0 Then
-                If 1 - _model.Mat.Sqr2(_currentIndex) > 0 Then
+                If 1 - _model.Mat.SquaredR2(_currentIndex) > 0 Then
                     ' F for the cumulative R-squared, (R²/df1) / ((1-R²)/df2). With R² = 0.5, df1
                     ' = 1 and df2 = 10, this gives 0.5 / (0.5/10) = 10.
-                    Xmin = _model.Mat.Sqr2(_currentIndex) / MarginRight / ((1 - _model.Mat.Sqr2(_currentIndex)) / MaxValue)
+                    Xmin = _model.Mat.SquaredR2(_currentIndex) / MarginRight / ((1 - _model.Mat.SquaredR2(_currentIndex)) / MaxValue)
                     Ymin = 1 - DistributionFunctions.FDistributionCdf(Xmin, MarginRight, MaxValue)
 
                 End If
@@ -64,15 +64,15 @@ Partial Friend NotInheritable Class PanelReportWriter
                     ' F for the R-squared increment, ((RSquare - R²)/df1) / ((1 - RSquare)/DFe).
                     ' With RSquare = 0.6, R² = 0.5, df1 = 2 and DFe = 20, this gives 0.05 / 0.02 =
                     ' 2.5.
-                    Xmax = (_model.RSquare - _model.Mat.Sqr2(_currentIndex)) / MarginBottom / ((1 - _model.RSquare) / StepSize)
+                    Xmax = (_model.RSquare - _model.Mat.SquaredR2(_currentIndex)) / MarginBottom / ((1 - _model.RSquare) / StepSize)
                     Ymax = 1 - DistributionFunctions.FDistributionCdf(Xmax, MarginBottom, StepSize)
                 End If
             End If
 
-            _rowValues(2) = ListSamples.FormatNumberValue(_model.Mat.Sqr2(_currentIndex), _model.Fmt(2))
+            _rowValues(2) = ListSamples.FormatNumberValue(_model.Mat.SquaredR2(_currentIndex), _model.Fmt(2))
             _rowValues(3) = ListSamples.FormatNumberValue(Xmin, _model.Fmt(12))
             _rowValues(4) = ListSamples.FormatNumberValue(Ymin, _model.Fmt(8)) ' p-value
-            _rowValues(5) = ListSamples.FormatNumberValue(_model.RSquare - _model.Mat.Sqr2(_currentIndex), _model.Fmt(2))
+            _rowValues(5) = ListSamples.FormatNumberValue(_model.RSquare - _model.Mat.SquaredR2(_currentIndex), _model.Fmt(2))
             _rowValues(6) = ListSamples.FormatNumberValue(Xmax, _model.Fmt(12))
             _rowValues(7) = ListSamples.FormatNumberValue(Ymax, _model.Fmt(8)) ' p-value
 

@@ -29,14 +29,14 @@ Partial Friend NotInheritable Class PanelReportWriter
             ' 1 to 6.
             ReDim _rowValues(6)
             _rowValues(1) = _model.Mdl.XLab(_currentIndex)
-            _rowValues(2) = ListSamples.FormatNumberValue(_model.Mat.Sqr2(_currentIndex), _model.Fmt(2))
+            _rowValues(2) = ListSamples.FormatNumberValue(_model.Mat.SquaredR2(_currentIndex), _model.Fmt(2))
             ' When SSTotal is zero or less, columns 3 and 4 stay empty because ReDim just cleared
             ' them, and the division is never attempted.
             If _model.SSTotal > 0 Then
             _rowValues(3) = ListSamples.FormatNumberValue(_model.Mat.IncSeqSS(_currentIndex) / _model.SSTotal, _model.Fmt(2))
             _rowValues(4) = ListSamples.FormatNumberValue(_model.Mat.LastSS(_currentIndex) / _model.SSTotal, _model.Fmt(2))
 			End If
-            _rowValues(5) = ListSamples.FormatNumberValue(_model.Mat.Smpr2(_currentIndex), _model.Fmt(2))
+            _rowValues(5) = ListSamples.FormatNumberValue(_model.Mat.SamplePartialR2(_currentIndex), _model.Fmt(2))
             ' The partial correlation is squared here. For example, 0.5 prints as 0.25.
             _rowValues(6) = ListSamples.FormatNumberValue(_model.Mat.PartialCorr(_currentIndex) ^ 2, _model.Fmt(2))
             AutoReportModule.AddModelRow(6, _model.SkipChars, _rowValues, _rowCount, HeaderInfo)
@@ -68,7 +68,7 @@ Partial Friend NotInheritable Class PanelReportWriter
             _rowValues(1) = _model.Mdl.XLab(_currentIndex)
             ' This scales Sqr2 back to a sum of squares. For example, 0.25 with SSTotal 400 gives
             ' 100.
-            _rowValues(2) = ListSamples.FormatNumberValue(_model.Mat.Sqr2(_currentIndex) * _model.SSTotal, _model.Fmt(6))
+            _rowValues(2) = ListSamples.FormatNumberValue(_model.Mat.SquaredR2(_currentIndex) * _model.SSTotal, _model.Fmt(6))
             _rowValues(3) = ListSamples.FormatNumberValue(_model.Mat.IncSeqSS(_currentIndex), _model.Fmt(6))
             _rowValues(4) = ListSamples.FormatNumberValue(_model.Mat.LastSS(_currentIndex), _model.Fmt(6))
             _rowValues(5) = ListSamples.FormatNumberValue(_model.Mat.SimpleCorr(_currentIndex), _model.Fmt(2))

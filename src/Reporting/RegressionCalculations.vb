@@ -44,7 +44,7 @@ Module RegressionCalculations
                     Xov = AWind.Observations.Xd(i) - Sc.CO.Rho * XwOld.Xd(i) - Sc.Mat.Mean(i)
                     For k = 1 To Sc.NAX
                         jc = Sc.Indices(k)
-                        Xjv = (AWind.Observations.Xd(jc) - Sc.CO.Rho * XwOld.Xd(jc) - Sc.Mat.Mean(jc)) * Sc.Mat.C(Sc.IR(i, jc), Sc.IC(i, jc))
+                        Xjv = (AWind.Observations.Xd(jc) - Sc.CO.Rho * XwOld.Xd(jc) - Sc.Mat.Mean(jc)) * Sc.Mat.ConstraintMatrix(Sc.IR(i, jc), Sc.IC(i, jc))
                         AWind.Curve.Leverage = AWind.Curve.Leverage + Xov * Xjv
                     Next
                 End If
@@ -104,7 +104,7 @@ Module RegressionCalculations
         Dim i As Integer, c As Double, ixc As Integer
         Dim jyx As Integer, ixy As Integer
         ReDim Sc.Mat.Corr(Sc.MaxRIndex, Sc.MaxCIndex)
-        ReDim Sc.Mat.Axx(Sc.MaxRIndex, Sc.MaxCIndex)
+        ReDim Sc.Mat.CrossProduct(Sc.MaxRIndex, Sc.MaxCIndex)
         Dim j As Integer, Sxx As Double, Syy As Double, Sxy As Double
         Dim jxx As Integer, jxy As Integer, ixx As Integer
         Dim iyx As Integer, iyy As Integer
@@ -116,7 +116,7 @@ Module RegressionCalculations
                 If i Mod 50 = 0 Then
                     ChartHelpers.PollForCancel()
                 End If
-                Sxx = Sc.Mat.AX(jxx, ixc)
+                Sxx = Sc.Mat.ScaledMatrix(jxx, ixc)
                 ' Sums below ChartScale count as zero and raise ZWarn, so a near-constant column
                 ' gives correlation 0 instead of dividing by a tiny root.
                 If Sxx < GlobalSettings.ChartScale Then
@@ -129,17 +129,17 @@ Module RegressionCalculations
                     ' Entries paired with index MC get SumWeights times the mean, and the MC
                     ' diagonal gets SumWeights. These are the sums a column of ones would give
                     ' against each variable.
-                    Sc.Mat.Axx(iyx, iyy) = Sc.SumWeights * Sc.Mat.Mean(i)
+                    Sc.Mat.CrossProduct(iyx, iyy) = Sc.SumWeights * Sc.Mat.Mean(i)
                 Else
-                    Sc.Mat.Axx(iyx, iyy) = Sc.SumWeights
+                    Sc.Mat.CrossProduct(iyx, iyy) = Sc.SumWeights
                 End If
                 For j = i To Sc.MC
                     jyx = Sc.IR(i, j) : ixy = Sc.IC(i, j)
                     jxy = Sc.IR(j, j) : ixx = Sc.IC(j, j)
                     ' SST is the centered sum of squares of the last variable, read before any
                     ' clamping.
-                    If i = Sc.MC And j = Sc.MC Then Sc.SST = Sc.Mat.AX(jyx, ixy)
-                    Syy = Sc.Mat.AX(jxy, ixx)
+                    If i = Sc.MC And j = Sc.MC Then Sc.SST = Sc.Mat.ScaledMatrix(jyx, ixy)
+                    Syy = Sc.Mat.ScaledMatrix(jxy, ixx)
                     If Syy < GlobalSettings.ChartScale Then
                         Syy = 0
                         Sc.ZWarn = 1
@@ -151,11 +151,11 @@ Module RegressionCalculations
                     Else
                         c = System.Math.Sqrt(c)
                     End If
-                    Sxy = Sc.Mat.AX(jyx, ixy)
+                    Sxy = Sc.Mat.ScaledMatrix(jyx, ixy)
                     If i < Sc.MC And j < Sc.MC Then
                         ' Turns the centered sum back into a raw cross product. With SumWeights =
                         ' 10 and means 2 and 3, a centered 5 becomes 65.
-                        Sc.Mat.Axx(jyx, ixy) = Sxy + Sc.SumWeights * Sc.Mat.Mean(i) * Sc.Mat.Mean(j)
+                        Sc.Mat.CrossProduct(jyx, ixy) = Sxy + Sc.SumWeights * Sc.Mat.Mean(i) * Sc.Mat.Mean(j)
                     End If
                     If Sxy > 0 Then
                         If System.Math.Abs(Sxy) < GlobalSettings.ChartScale Then
@@ -174,7 +174,7 @@ Module RegressionCalculations
             For i = 1 To Sc.MC
                 For j = i To Sc.MC
                     jyx = Sc.IR(i, j) : ixy = Sc.IC(i, j)
-                    Sc.Mat.XX(jyx, ixy) = Sc.Mat.Axx(jyx, ixy)
+                    Sc.Mat.PredictorMatrix(jyx, ixy) = Sc.Mat.CrossProduct(jyx, ixy)
                 Next
             Next
             For i = 1 To Sc.MC
@@ -182,7 +182,7 @@ Module RegressionCalculations
                     ChartHelpers.PollForCancel()
                 End If
                 jxx = Sc.IR(i, i) : ixc = Sc.IC(i, i)
-                Sxx = Sc.Mat.Axx(jxx, ixc)
+                Sxx = Sc.Mat.CrossProduct(jxx, ixc)
                 If Sxx < GlobalSettings.ChartScale Then
                     Sxx = 0
                     Sc.ZWarn = 1
@@ -190,7 +190,7 @@ Module RegressionCalculations
                 For j = i + 1 To Sc.MC
                     jyx = Sc.IR(i, j) : ixy = Sc.IC(i, j)
                     jxy = Sc.IR(j, j) : ixx = Sc.IC(j, j)
-                    Syy = Sc.Mat.Axx(jxy, ixx)
+                    Syy = Sc.Mat.CrossProduct(jxy, ixx)
                     If Syy < GlobalSettings.ChartScale Then
                         Syy = 0
                         Sc.ZWarn = 1
@@ -202,7 +202,7 @@ Module RegressionCalculations
                     Else
                         c = System.Math.Sqrt(c)
                     End If
-                    Sxy = Sc.Mat.Axx(jyx, ixy)
+                    Sxy = Sc.Mat.CrossProduct(jyx, ixy)
                     If Sxy > 0 Then
                         If System.Math.Abs(Sxy) < GlobalSettings.ChartScale Then
                             Sxy = 0
@@ -210,14 +210,14 @@ Module RegressionCalculations
                         End If
                     End If
                     If c > 0 Then
-                        Sc.Mat.Axx(jyx, ixy) = Sxy / c
+                        Sc.Mat.CrossProduct(jyx, ixy) = Sxy / c
                     Else
-                        Sc.Mat.Axx(jyx, ixy) = 0
+                        Sc.Mat.CrossProduct(jyx, ixy) = 0
                     End If
                 Next
                 ' The diagonal is set to 1 only after row i is done, because rows after i still
                 ' read Axx(j, j) for j > i as unscaled sums.
-                Sc.Mat.Axx(jxx, ixc) = 1
+                Sc.Mat.CrossProduct(jxx, ixc) = 1
             Next
             ChartHelpers.PollForCancel()
         End With
@@ -230,27 +230,27 @@ Module RegressionCalculations
             j As Integer, k As Integer, jy As Integer, jyy As Integer, Syy As Double
         Sc.BuiltFlag = 0
         Sc.Warning = ""
-        ReDim Sc.Mat.AX(Sc.MaxRIndex, Sc.MaxCIndex)
-        ReDim Sc.Mat.A(Sc.MaxRIndex, Sc.MaxCIndex)
-        ReDim Sc.Mat.C(Sc.MaxRIndex, Sc.MaxCIndex)
-        ReDim Sc.Mat.XX(Sc.MaxRIndex, Sc.MaxCIndex)
+        ReDim Sc.Mat.ScaledMatrix(Sc.MaxRIndex, Sc.MaxCIndex)
+        ReDim Sc.Mat.DataMatrix(Sc.MaxRIndex, Sc.MaxCIndex)
+        ReDim Sc.Mat.ConstraintMatrix(Sc.MaxRIndex, Sc.MaxCIndex)
+        ReDim Sc.Mat.PredictorMatrix(Sc.MaxRIndex, Sc.MaxCIndex)
         ReDim Sc.Mat.Mean(Sc.MC)
         ReDim Sc.Mat.Beta(Sc.MC)
-        ReDim Sc.Mat.Iss(Sc.MC)
+        ReDim Sc.Mat.IncSeqSS(Sc.MC)
         ReDim Sc.Mat.MinHold(Sc.MC)
         ReDim Sc.Mat.MaxHold(Sc.MC)
         ReDim Sc.Mat.SeBeta(Sc.MC)
         ReDim Sc.Mat.StdBeta(Sc.MC)
         ReDim Sc.Mat.TvBeta(Sc.MC)
         ReDim Sc.Mat.TpBeta(Sc.MC)
-        ReDim Sc.Mat.Sqr2(Sc.MC)
-        ReDim Sc.Mat.Smpr2(Sc.MC)
+        ReDim Sc.Mat.SquaredR2(Sc.MC)
+        ReDim Sc.Mat.SamplePartialR2(Sc.MC)
         ReDim Sc.Mat.InvDiag(Sc.MC)
         ReDim Sc.Mat.SimpleCorr(Sc.MC)
         ReDim Sc.Mat.PartialCorr(Sc.MC)
         ReDim Sc.Mat.IncSeqSS(Sc.MC)
         ReDim Sc.Mat.LastSS(Sc.MC)
-        ReDim Sc.Mat.vif(Sc.MC)
+        ReDim Sc.Mat.VarianceInflation(Sc.MC)
         Sc.N = 0
         Sc.SumWeights = 0
         For i = 1 To Sc.MC
@@ -293,7 +293,7 @@ Module RegressionCalculations
                         jy = Sc.Indices(k)
                         jyy = Sc.IR(jy, i) : ixy = Sc.IC(jy, i)
                         c = x.Xd(jy) - Sc.CO.Rho * Xc.Xd(jy)
-                        Sc.Mat.AX(jyy, ixy) = Sc.Mat.AX(jyy, ixy) + Sc.Si * (c - Sc.Mat.Mean(jy))
+                        Sc.Mat.ScaledMatrix(jyy, ixy) = Sc.Mat.ScaledMatrix(jyy, ixy) + Sc.Si * (c - Sc.Mat.Mean(jy))
                     Next
                 Else
                     If Sc.SumWeights > 0 Then Syy = w * (c - Sc.Mat.Mean(i)) / Sc.SumWeights
@@ -851,7 +851,7 @@ Module RegressionCalculations
         ' predictors shift to 2..NAX+1.
         If Sc.Mdl.NoInt = 0 Then
             b = Sc.NAX + 1
-            ReDim Sc.Mat.XXI(b, b)
+            ReDim Sc.Mat.PredictorInverse(b, b)
             For j = 1 To b
                 i = Sc.Indices(j)
                 If j <= Sc.NAX Then Jyd = j + 1 Else Jyd = 1
@@ -861,25 +861,25 @@ Module RegressionCalculations
                     ' Both (i, jyy) and (jyy, i) are read, while ComputeCorrelations fills only j
                     ' >= i. IR and IC must therefore send both orders to the same cell.
                     iyx = Sc.IR(i, jyy) : ixy = Sc.IC(i, jyy)
-                    Sc.Mat.XXI(Jyd, Ixd) = Sc.Mat.XX(iyx, ixy)
+                    Sc.Mat.PredictorInverse(Jyd, Ixd) = Sc.Mat.PredictorMatrix(iyx, ixy)
                 Next
             Next
         Else
             b = Sc.NAX
-            ReDim Sc.Mat.XXI(b, b)
+            ReDim Sc.Mat.PredictorInverse(b, b)
             For j = 1 To b
                 i = Sc.Indices(j)
                 For jy = 1 To b
                     jyy = Sc.Indices(jy)
                     iyx = Sc.IR(i, jyy) : ixy = Sc.IC(i, jyy)
-                    Sc.Mat.XXI(j, jy) = Sc.Mat.XX(iyx, ixy)
+                    Sc.Mat.PredictorInverse(j, jy) = Sc.Mat.PredictorMatrix(iyx, ixy)
                 Next
             Next
         End If
         '  For inverting
         X10 = GlobalSettings.ChartScale
         ' ChartScale is passed as the tolerance for the inversion.
-        MatrixPrintHelpers.InvertWithDeterminant(Sc.Mat.XXI, b, Det, X10)
+        MatrixPrintHelpers.InvertWithDeterminant(Sc.Mat.PredictorInverse, b, Det, X10)
     End Sub
 End Module
 End Namespace

@@ -121,8 +121,8 @@ Partial Friend NotInheritable Class RegressionReport
             ' sqrt(AX / (N - 1)), e.g. 36 with N = 10 gives 2.
             _groupId = .IR(_currentIndex, _currentIndex)
             _columnCount = .IC(_currentIndex, _currentIndex)
-            If .Mat.AX(_groupId, _columnCount) > 0.0 And .N > 1 Then
-               _rowValues(4) = ListSamples.FormatNumberValue(Sqrt(Abs(.Mat.AX(_groupId, _columnCount) / (.N - 1))), .Fmt(9))
+            If .Mat.ScaledMatrix(_groupId, _columnCount) > 0.0 And .N > 1 Then
+               _rowValues(4) = ListSamples.FormatNumberValue(Sqrt(Abs(.Mat.ScaledMatrix(_groupId, _columnCount) / (.N - 1))), .Fmt(9))
             Else
                ' A non-positive entry, or N of 1 or less, stores a number near the most negative
                ' Double instead of a formatted value.

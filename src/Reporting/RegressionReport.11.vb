@@ -160,7 +160,7 @@ Partial Friend NotInheritable Class RegressionReport
             If _analysisMode = 1 Then
                 _jacobian(_rank, 1) = _results.Mat.CorrEv(_rank)
             Else
-                _jacobian(_rank, 1) = _results.Mat.AxxEv(_rank)
+                _jacobian(_rank, 1) = _results.Mat.CrossProductEigenvalues(_rank)
             End If
 
             ' For each variable (row _rank of the eigenvector matrix), this sums its squared
@@ -173,8 +173,8 @@ Partial Friend NotInheritable Class RegressionReport
                         _maxRange = _maxRange + Math.Pow(_results.Mat.CorrEvC(_rank, _columnIndex), 2) / _results.Mat.CorrEv(_columnIndex)
                     End If
                 Else
-                    If _results.Mat.AxxEv(_rank) > 0 Then
-                        _maxRange = _maxRange + Math.Pow(_results.Mat.AxxEvC(_rank, _columnIndex), 2) / _results.Mat.AxxEv(_columnIndex)
+                    If _results.Mat.CrossProductEigenvalues(_rank) > 0 Then
+                        _maxRange = _maxRange + Math.Pow(_results.Mat.CrossProductEigenvectors(_rank, _columnIndex), 2) / _results.Mat.CrossProductEigenvalues(_columnIndex)
                     End If
                 End If
             Next _columnIndex
@@ -188,8 +188,8 @@ Partial Friend NotInheritable Class RegressionReport
                             _jacobian(_columnIndex, _rank + _matPrinter.FixedColumn) = Math.Pow(_results.Mat.CorrEvC(_rank, _columnIndex), 2) / _results.Mat.CorrEv(_columnIndex) / _maxRange * 100.0
                         End If
                     Else
-                        If _results.Mat.AxxEv(_columnIndex) > 0 Then
-                            _jacobian(_columnIndex, _rank + _matPrinter.FixedColumn) = Math.Pow(_results.Mat.AxxEvC(_rank, _columnIndex), 2) / _results.Mat.AxxEv(_columnIndex) / _maxRange * 100.0
+                        If _results.Mat.CrossProductEigenvalues(_columnIndex) > 0 Then
+                            _jacobian(_columnIndex, _rank + _matPrinter.FixedColumn) = Math.Pow(_results.Mat.CrossProductEigenvectors(_rank, _columnIndex), 2) / _results.Mat.CrossProductEigenvalues(_columnIndex) / _maxRange * 100.0
                         End If
                     End If
                 Else

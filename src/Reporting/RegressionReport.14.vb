@@ -61,10 +61,10 @@ Partial Friend NotInheritable Class RegressionReport
                     End If
                     _rowValues(5) = ListSamples.FormatNumberValue(_results.Mat.TpBeta(_currentIndex), _results.Fmt(8))
 
-                    If (_results.Mat.vif(_currentIndex) > 0.0#) Then
+                    If (_results.Mat.VarianceInflation(_currentIndex) > 0.0#) Then
                         ' Tolerance is 1 / VIF, so VIF 4 gives 0.75. The guard above keeps the
                         ' division away from zero.
-                        _rowValues(6) = ListSamples.FormatNumberValue(1.0# - 1.0# / _results.Mat.vif(_currentIndex), _results.Fmt(8))
+                        _rowValues(6) = ListSamples.FormatNumberValue(1.0# - 1.0# / _results.Mat.VarianceInflation(_currentIndex), _results.Fmt(8))
                     End If
                 End If
             End If
@@ -137,7 +137,7 @@ Partial Friend NotInheritable Class RegressionReport
             If (_analysisMode = 1) Then
                 _midpoint = _midpoint + _results.Mat.CorrEv(_currentIndex)
             Else
-                _midpoint = _midpoint + _results.Mat.AxxEv(_currentIndex)
+                _midpoint = _midpoint + _results.Mat.CrossProductEigenvalues(_currentIndex)
             End If
         Next
 
@@ -151,7 +151,7 @@ Partial Friend NotInheritable Class RegressionReport
             If (_analysisMode = 1) Then
                 _jacobian(_currentIndex, 1) = _results.Mat.CorrEv(_currentIndex)
             Else
-                _jacobian(_currentIndex, 1) = _results.Mat.AxxEv(_currentIndex)
+                _jacobian(_currentIndex, 1) = _results.Mat.CrossProductEigenvalues(_currentIndex)
             End If
 
             ' If the sum is not positive, the percent and cumulative columns keep their zero

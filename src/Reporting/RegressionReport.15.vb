@@ -185,15 +185,15 @@ Partial Friend NotInheritable Class RegressionReport
             ' positive. Slot 0 is unused.
             ReDim _rowValues(6)
             _rowValues(1) = _results.Mdl.XLab(_currentIndex)
-            _rowValues(2) = ListSamples.FormatNumberValue(_results.Mat.vif(_currentIndex), _results.Fmt(8)) 'VIF
+            _rowValues(2) = ListSamples.FormatNumberValue(_results.Mat.VarianceInflation(_currentIndex), _results.Fmt(8)) 'VIF
 
             ' The guard keeps 1/VIF away from a zero or negative VIF.
-            If _results.Mat.vif(_currentIndex) > 0.0 Then
+            If _results.Mat.VarianceInflation(_currentIndex) > 0.0 Then
                 ' Since VIF = 1/(1 - R²), this column is R² of the predictor on the others. For
                 ' VIF 4, 1 - 0.25 gives 0.75.
-                _rowValues(3) = ListSamples.FormatNumberValue((1.0 - 1.0 / _results.Mat.vif(_currentIndex)), _results.Fmt(2))
+                _rowValues(3) = ListSamples.FormatNumberValue((1.0 - 1.0 / _results.Mat.VarianceInflation(_currentIndex)), _results.Fmt(2))
                 ' This simplifies to 1/VIF, the tolerance. For VIF 4 it is 0.25.
-                _rowValues(4) = ListSamples.FormatNumberValue((1.0 - (1.0 - 1.0 / _results.Mat.vif(_currentIndex))), _results.Fmt(2))
+                _rowValues(4) = ListSamples.FormatNumberValue((1.0 - (1.0 - 1.0 / _results.Mat.VarianceInflation(_currentIndex))), _results.Fmt(2))
             End If
             ' The diagonal entry for this predictor is shown with format 13.
             _rowValues(5) = ListSamples.FormatNumberValue(_results.Mat.InvDiag(_currentIndex), _results.Fmt(13))

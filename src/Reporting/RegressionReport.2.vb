@@ -248,7 +248,7 @@ Partial Friend NotInheritable Class RegressionReport
                 If GlobalSettings.CurrentProcDataStorage.IsEnabled(17) Then
                     For _currentIndex = 1 To _results.NAX + Math.Abs(_results.Mdl.Intercept)
                         For _modelIndex = 1 To _results.NAX + Math.Abs(_results.Mdl.Intercept)
-                            ProcDataHelpers.StoreDouble(_results.Mat.XXI(_currentIndex, _modelIndex), _modelIndex, 17, _currentIndex - 1)
+                            ProcDataHelpers.StoreDouble(_results.Mat.PredictorInverse(_currentIndex, _modelIndex), _modelIndex, 17, _currentIndex - 1)
                         Next
                     Next
                 End If
@@ -257,7 +257,7 @@ Partial Friend NotInheritable Class RegressionReport
                         For _modelIndex = 1 To _results.NAX + Math.Abs(_results.Mdl.Intercept)
                             ' A negative MSE writes the sentinel instead of a covariance.
                             If _results.MSE >= 0 Then
-                                ProcDataHelpers.StoreDouble(_results.Mat.XXI(_currentIndex, _modelIndex) * _results.MSE, _modelIndex, 18, _currentIndex - 1)
+                                ProcDataHelpers.StoreDouble(_results.Mat.PredictorInverse(_currentIndex, _modelIndex) * _results.MSE, _modelIndex, 18, _currentIndex - 1)
                             Else
                                 ProcDataHelpers.StoreDouble(-1.7E+308, _modelIndex, 18, _currentIndex - 1)
                             End If

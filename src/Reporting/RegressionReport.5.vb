@@ -37,23 +37,23 @@ Partial Friend NotInheritable Class RegressionReport
             _rSquareRatioB = -1.7E+308
             ' Both guards leave the sentinel in place instead of dividing by zero: no model
             ' degrees of freedom left, or R-squared of 1.
-            If _rowFactor > 0 AndAlso _angle > 0 AndAlso (1 - _results.Mat.Sqr2(_currentIndex)) > 0 Then
+            If _rowFactor > 0 AndAlso _angle > 0 AndAlso (1 - _results.Mat.SquaredR2(_currentIndex)) > 0 Then
                 ' F for the terms entered so far: (R2/k) / ((1-R2)/(N+NoInt-k-1)). Example: N=20,
                 ' NoInt=0, k=2, R2=0.5 gives df 17 and F = 0.25/0.0294 = 8.5.
-                _ambientTemp = (_results.Mat.Sqr2(_currentIndex) / _rowFactor) / ((1 - _results.Mat.Sqr2(_currentIndex)) / _angle)
+                _ambientTemp = (_results.Mat.SquaredR2(_currentIndex) / _rowFactor) / ((1 - _results.Mat.SquaredR2(_currentIndex)) / _angle)
                 _baseLoad = 1 - DistributionFunctions.FDistributionCdf(_ambientTemp, _rowFactor, _angle)
             End If
             If _remainingRows > 0 AndAlso _freeDf > 0 AndAlso (1 - _results.RSquare) > 0 Then
                 ' F for the terms entered after this row, from the gap between full-model
                 ' R-squared and the R-squared at this row. It is tested on NAX-k and DFe degrees
                 ' of freedom.
-                _peakLoad = ((_results.RSquare - _results.Mat.Sqr2(_currentIndex)) / _remainingRows) / ((1 - _results.RSquare) / _freeDf)
+                _peakLoad = ((_results.RSquare - _results.Mat.SquaredR2(_currentIndex)) / _remainingRows) / ((1 - _results.RSquare) / _freeDf)
                 _rSquareRatioB = 1 - DistributionFunctions.FDistributionCdf(_peakLoad, _remainingRows, _freeDf)
             End If
-            _rowValues(2) = CStr(ListSamples.FormatNumberValue(_results.Mat.Sqr2(_currentIndex), _results.Fmt(2)))
+            _rowValues(2) = CStr(ListSamples.FormatNumberValue(_results.Mat.SquaredR2(_currentIndex), _results.Fmt(2)))
             _rowValues(3) = CStr(ListSamples.FormatNumberValue(_ambientTemp, _results.Fmt(12)))
             _rowValues(4) = CStr(ListSamples.FormatNumberValue(_baseLoad, _results.Fmt(8)))
-            _rowValues(5) = CStr(ListSamples.FormatNumberValue((_results.RSquare - _results.Mat.Sqr2(_currentIndex)), _results.Fmt(2)))
+            _rowValues(5) = CStr(ListSamples.FormatNumberValue((_results.RSquare - _results.Mat.SquaredR2(_currentIndex)), _results.Fmt(2)))
             _rowValues(6) = CStr(ListSamples.FormatNumberValue(_peakLoad, _results.Fmt(12)))
             _rowValues(7) = CStr(ListSamples.FormatNumberValue(_rSquareRatioB, _results.Fmt(8)))
             AutoReportModule.AddModelRow(7, _results.SkipChars, _rowValues, _sampleCount, _header)

@@ -38,14 +38,14 @@ Namespace Reporting
                 ' AddModelRow.
                 _rowValues = New Object(6) {}
                 _rowValues(1) = _results.Mdl.XLab(_currentIndex) '1
-                _rowValues(2) = ListSamples.FormatNumberValue(_results.Mat.Sqr2(_currentIndex), _results.Fmt(2)) '2
+                _rowValues(2) = ListSamples.FormatNumberValue(_results.Mat.SquaredR2(_currentIndex), _results.Fmt(2)) '2
                 ' When SSTotal is zero or less, columns 3 and 4 stay Nothing rather than dividing
                 ' by it. For example, IncSeqSS 12.5 over SSTotal 50 shows 0.25.
                 If (_results.SSTotal > 0) Then
                     _rowValues(3) = ListSamples.FormatNumberValue(_results.Mat.IncSeqSS(_currentIndex) / _results.SSTotal, _results.Fmt(2)) '3
                     _rowValues(4) = ListSamples.FormatNumberValue(_results.Mat.LastSS(_currentIndex) / _results.SSTotal, _results.Fmt(2)) '4
                 End If
-                _rowValues(5) = ListSamples.FormatNumberValue(_results.Mat.Smpr2(_currentIndex), _results.Fmt(2)) '5
+                _rowValues(5) = ListSamples.FormatNumberValue(_results.Mat.SamplePartialR2(_currentIndex), _results.Fmt(2)) '5
                 ' The partial correlation is squared here but shown unsquared in the second table.
                 _rowValues(6) = ListSamples.FormatNumberValue(_results.Mat.PartialCorr(_currentIndex) ^ 2, _results.Fmt(2)) '6
                 AutoReportModule.AddModelRow(6, _results.SkipChars, _rowValues, _sampleCount, _header)
@@ -74,7 +74,7 @@ Namespace Reporting
                 _rowValues(1) = _results.Mdl.XLab(_currentIndex) '1
                 ' Sqr2 times SSTotal turns the R² increase back into a sum of squares. For
                 ' example, 0.1 × 200 = 20.
-                _rowValues(2) = ListSamples.FormatNumberValue(_results.Mat.Sqr2(_currentIndex) * _results.SSTotal, _results.Fmt(6)) '2
+                _rowValues(2) = ListSamples.FormatNumberValue(_results.Mat.SquaredR2(_currentIndex) * _results.SSTotal, _results.Fmt(6)) '2
                 _rowValues(3) = ListSamples.FormatNumberValue(_results.Mat.IncSeqSS(_currentIndex), _results.Fmt(6)) '3
                 _rowValues(4) = ListSamples.FormatNumberValue(_results.Mat.LastSS(_currentIndex), _results.Fmt(6)) '4
                 _rowValues(5) = ListSamples.FormatNumberValue(_results.Mat.SimpleCorr(_currentIndex), _results.Fmt(2)) '5

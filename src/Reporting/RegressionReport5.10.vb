@@ -113,8 +113,8 @@ Namespace Reporting
                     _barWidth = (_model.IR(RowIndex, RowIndex)) : _columnCount = (_model.IC(RowIndex, RowIndex))
                     ' The standard deviation is the root of the diagonal sum over N-1. A sum of 36
                     ' with N = 10 gives 2. The N > 1 check keeps the divisor above zero.
-                    If ((_model.Mat.AX(_barWidth, _columnCount) > 0) And (_model.N > 1)) Then
-                        _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Math.Abs(_model.Mat.AX(_barWidth, _columnCount) / (_model.N - 1))), _model.Fmt(9))
+                    If ((_model.Mat.ScaledMatrix(_barWidth, _columnCount) > 0) And (_model.N > 1)) Then
+                        _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Math.Abs(_model.Mat.ScaledMatrix(_barWidth, _columnCount) / (_model.N - 1))), _model.Fmt(9))
                     Else
                         ' A sum that is not positive, or a single observation, leaves -1.7E+308 in
                         ' the cell instead of a formatted value.

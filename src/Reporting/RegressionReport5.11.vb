@@ -160,7 +160,7 @@ Partial Friend NotInheritable Class RegressionReport5
 			If LayoutMode = 1 Then
 				ResultMatrix(_cutoffIndex, 1) = _model.Mat.CorrEv(_cutoffIndex)
 			Else
-				ResultMatrix(_cutoffIndex, 1) = _model.Mat.AxxEv(_cutoffIndex)
+				ResultMatrix(_cutoffIndex, 1) = _model.Mat.CrossProductEigenvalues(_cutoffIndex)
 			End If
 
 			' Restart the sum for each coefficient.
@@ -177,8 +177,8 @@ Partial Friend NotInheritable Class RegressionReport5
 						_normalizedX = _normalizedX + ((_model.Mat.CorrEvC(_cutoffIndex, _pageIndex) ^ 2) / _model.Mat.CorrEv(_pageIndex))
 					End If
 				Else
-					If _model.Mat.AxxEv(_cutoffIndex) > 0 Then
-						_normalizedX = _normalizedX + ((_model.Mat.AxxEvC(_cutoffIndex, _pageIndex) ^ 2) / _model.Mat.AxxEv(_pageIndex))
+					If _model.Mat.CrossProductEigenvalues(_cutoffIndex) > 0 Then
+						_normalizedX = _normalizedX + ((_model.Mat.CrossProductEigenvectors(_cutoffIndex, _pageIndex) ^ 2) / _model.Mat.CrossProductEigenvalues(_pageIndex))
 					End If
 				End If
 			Next _pageIndex
@@ -190,8 +190,8 @@ Partial Friend NotInheritable Class RegressionReport5
 							ResultMatrix(_pageIndex, _cutoffIndex + Table.FixedColumn) = (_model.Mat.CorrEvC(_cutoffIndex, _pageIndex) ^ 2) / _model.Mat.CorrEv(_pageIndex) / _normalizedX * 100
 						End If
 					Else
-						If _model.Mat.AxxEv(_pageIndex) > 0 Then
-							ResultMatrix(_pageIndex, _cutoffIndex + Table.FixedColumn) = (_model.Mat.AxxEvC(_cutoffIndex, _pageIndex) ^ 2) / _model.Mat.AxxEv(_pageIndex) / _normalizedX * 100
+						If _model.Mat.CrossProductEigenvalues(_pageIndex) > 0 Then
+							ResultMatrix(_pageIndex, _cutoffIndex + Table.FixedColumn) = (_model.Mat.CrossProductEigenvectors(_cutoffIndex, _pageIndex) ^ 2) / _model.Mat.CrossProductEigenvalues(_pageIndex) / _normalizedX * 100
 						End If
 					End If
 				Else

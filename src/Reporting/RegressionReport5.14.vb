@@ -51,11 +51,11 @@ Namespace Reporting
                             _rowValues(4) = ListSamples.FormatNumberValue((_model.NAX - 1) + _model.Mat.TvBeta(RowIndex) * _model.Mat.TvBeta(RowIndex), _model.Fmt(12))
                         End If
                         _rowValues(5) = ListSamples.FormatNumberValue(_model.Mat.TpBeta(RowIndex), _model.Fmt(8))
-                        If _model.Mat.vif(RowIndex) > 0 Then
+                        If _model.Mat.VarianceInflation(RowIndex) > 0 Then
                             ' This is the term's R-squared against the other terms, since VIF = 1
                             ' / (1 - R²); a VIF of 4 gives 0.75. A non-positive VIF leaves the
                             ' cell blank.
-                            _rowValues(6) = ListSamples.FormatNumberValue(1.0 - 1.0 / _model.Mat.vif(RowIndex), _model.Fmt(8))
+                            _rowValues(6) = ListSamples.FormatNumberValue(1.0 - 1.0 / _model.Mat.VarianceInflation(RowIndex), _model.Fmt(8))
                         End If
                     End If
                 End If
@@ -126,7 +126,7 @@ Namespace Reporting
                 If LayoutMode = 1 Then
                     EvidenceTotal = EvidenceTotal + _model.Mat.CorrEv(RowIndex)
                 Else
-                    EvidenceTotal = EvidenceTotal + _model.Mat.AxxEv(RowIndex)
+                    EvidenceTotal = EvidenceTotal + _model.Mat.CrossProductEigenvalues(RowIndex)
                 End If
             Next RowIndex
 
@@ -140,7 +140,7 @@ Namespace Reporting
                 If LayoutMode = 1 Then
                     ResultMatrix(RowIndex, 1) = _model.Mat.CorrEv(RowIndex)
                 Else
-                    ResultMatrix(RowIndex, 1) = _model.Mat.AxxEv(RowIndex)
+                    ResultMatrix(RowIndex, 1) = _model.Mat.CrossProductEigenvalues(RowIndex)
                 End If
                 ' If the total is not positive, the percent and cumulative columns stay at zero.
                 If EvidenceTotal > 0 Then

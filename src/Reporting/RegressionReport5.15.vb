@@ -154,11 +154,11 @@ Namespace Reporting
                 ' Reallocated per row so no value carries over; slot 0 is unused.
                 ReDim _rowValues(6)
                 _rowValues(1) = _model.Mdl.XLab(RowIndex)
-                _rowValues(2) = ListSamples.FormatNumberValue(_model.Mat.vif(RowIndex), _model.Fmt(8))
+                _rowValues(2) = ListSamples.FormatNumberValue(_model.Mat.VarianceInflation(RowIndex), _model.Fmt(8))
                 ' 1 - 1/VIF is the R² of this regressor on the others, e.g. VIF 4 gives 0.75; a
                 ' VIF of zero or less leaves the cell empty and avoids dividing by zero.
-                If _model.Mat.vif(RowIndex) > 0.0 Then
-                    _rowValues(3) = ListSamples.FormatNumberValue(1.0 - 1.0 / _model.Mat.vif(RowIndex), _model.Fmt(2))
+                If _model.Mat.VarianceInflation(RowIndex) > 0.0 Then
+                    _rowValues(3) = ListSamples.FormatNumberValue(1.0 - 1.0 / _model.Mat.VarianceInflation(RowIndex), _model.Fmt(2))
                 End If
 
                 AutoReportModule.AddModelRow(3, _model.SkipChars, _rowValues, DefaultInt, _reportState)

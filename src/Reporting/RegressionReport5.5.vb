@@ -44,23 +44,23 @@ Namespace Reporting
                 ' The partial F uses this step's R-squared on _errorDf numerator df against the
                 ' residual df. For N=20, NoInt=0, step 2 and R-squared 0.5: 0.5/2 / (0.5/17) =
                 ' 8.5. A perfect fit (R-squared 1) or no residual df skips it.
-                If _errorDf > 0 AndAlso _residualDf > 0 AndAlso 1 - _model.Mat.Sqr2(RowIndex) > 0 Then
-                    _alpha = _model.Mat.Sqr2(RowIndex) / _errorDf / ((1 - _model.Mat.Sqr2(RowIndex)) / _residualDf)
+                If _errorDf > 0 AndAlso _residualDf > 0 AndAlso 1 - _model.Mat.SquaredR2(RowIndex) > 0 Then
+                    _alpha = _model.Mat.SquaredR2(RowIndex) / _errorDf / ((1 - _model.Mat.SquaredR2(RowIndex)) / _residualDf)
                     _beta = 1 - DistributionFunctions.FDistributionCdf(_alpha, _errorDf, _residualDf)
                 End If
                 ' The F test for the terms after this step compares the full-model R-squared with
                 ' this step's. For R-squared 0.8, this step 0.5, 2 terms left and DFe 15: 0.3/2 /
                 ' (0.2/15) = 11.25.
                 If _bottomMargin > 0 AndAlso _totalDf > 0 AndAlso (1 - _model.RSquare) > 0 Then
-                    _gamma = (_model.RSquare - _model.Mat.Sqr2(RowIndex)) / _bottomMargin / ((1 - _model.RSquare) / _totalDf)
+                    _gamma = (_model.RSquare - _model.Mat.SquaredR2(RowIndex)) / _bottomMargin / ((1 - _model.RSquare) / _totalDf)
                     _delta = 1 - DistributionFunctions.FDistributionCdf(_gamma, _bottomMargin, _totalDf)
                 End If
 
-                _rowValues(2) = ListSamples.FormatNumberValue(_model.Mat.Sqr2(RowIndex), _model.Fmt(2))
+                _rowValues(2) = ListSamples.FormatNumberValue(_model.Mat.SquaredR2(RowIndex), _model.Fmt(2))
                 _rowValues(3) = ListSamples.FormatNumberValue(_alpha, _model.Fmt(12))
                 _rowValues(4) = ListSamples.FormatNumberValue(_beta, _model.Fmt(8))
                 ' This is the R-squared still gained by the terms not yet entered.
-                _rowValues(5) = ListSamples.FormatNumberValue(_model.RSquare - _model.Mat.Sqr2(RowIndex), _model.Fmt(2))
+                _rowValues(5) = ListSamples.FormatNumberValue(_model.RSquare - _model.Mat.SquaredR2(RowIndex), _model.Fmt(2))
                 _rowValues(6) = ListSamples.FormatNumberValue(_gamma, _model.Fmt(12))
                 _rowValues(7) = ListSamples.FormatNumberValue(_delta, _model.Fmt(8))
 
@@ -134,14 +134,14 @@ Namespace Reporting
                 ' stale, when SSTotal is not positive.
                 ReDim _rowValues(6)
                 _rowValues(1) = _model.Mdl.XLab(RowIndex)
-                _rowValues(2) = ListSamples.FormatNumberValue(_model.Mat.Sqr2(RowIndex), _model.Fmt(2))
+                _rowValues(2) = ListSamples.FormatNumberValue(_model.Mat.SquaredR2(RowIndex), _model.Fmt(2))
                 ' The SS shares are skipped when the total SS is zero, which avoids dividing by
                 ' zero.
                 If _model.SSTotal > 0 Then
                     _rowValues(3) = ListSamples.FormatNumberValue(_model.Mat.IncSeqSS(RowIndex) / _model.SSTotal, _model.Fmt(2))
                     _rowValues(4) = ListSamples.FormatNumberValue(_model.Mat.LastSS(RowIndex) / _model.SSTotal, _model.Fmt(2))
                 End If
-                _rowValues(5) = ListSamples.FormatNumberValue(_model.Mat.Smpr2(RowIndex), _model.Fmt(2))
+                _rowValues(5) = ListSamples.FormatNumberValue(_model.Mat.SamplePartialR2(RowIndex), _model.Fmt(2))
                 ' The partial correlation is squared to put it on the same scale as the R-squared
                 ' columns.
                 _rowValues(6) = ListSamples.FormatNumberValue(_model.Mat.PartialCorr(RowIndex) ^ 2, _model.Fmt(2))

@@ -35,7 +35,7 @@ Partial Friend NotInheritable Class RegressionReport5
 				_rowValues(1) = _model.Mdl.XLab(RowIndex)
 				' This column is scaled by the total sum of squares, e.g. Sqr2 0.25 times SSTotal
 				' 400 gives 100.
-				_rowValues(2) = ListSamples.FormatNumberValue(_model.Mat.Sqr2(RowIndex) * _model.SSTotal, _model.Fmt(6))
+				_rowValues(2) = ListSamples.FormatNumberValue(_model.Mat.SquaredR2(RowIndex) * _model.SSTotal, _model.Fmt(6))
 				_rowValues(3) = ListSamples.FormatNumberValue(_model.Mat.IncSeqSS(RowIndex), _model.Fmt(6))
 				_rowValues(4) = ListSamples.FormatNumberValue(_model.Mat.LastSS(RowIndex), _model.Fmt(6))
 				' Correlations use format 2, the sums of squares format 6.

@@ -106,8 +106,8 @@ Partial Friend NotInheritable Class RegressionReport6
             ' The value is divided by N-1, e.g. 36 with N = 10 gives sqrt(4) = 2. When it is not
             ' positive or N <= 1, the sentinel -1.7E+308 is stored instead, so N = 1 never reaches
             ' a division by zero.
-            If _model.Mat.AX(_itemGroup, _columnCount) > 0 And _model.N > 1 Then
-                _rowValues2(4) = ListSamples.FormatNumberValue(Math.Sqrt(Math.Abs(_model.Mat.AX(_itemGroup, _columnCount) / (_model.N - 1))), _model.Fmt(9))
+            If _model.Mat.ScaledMatrix(_itemGroup, _columnCount) > 0 And _model.N > 1 Then
+                _rowValues2(4) = ListSamples.FormatNumberValue(Math.Sqrt(Math.Abs(_model.Mat.ScaledMatrix(_itemGroup, _columnCount) / (_model.N - 1))), _model.Fmt(9))
             Else
                 _rowValues2(4) = -1.7E+308
             End If

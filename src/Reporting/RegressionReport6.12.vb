@@ -155,7 +155,7 @@ Friend NotInheritable Partial Class RegressionReport6
             If _reportMode = 1 Then
                _covariance(_factorIndex, 1) = _model.Mat.CorrEv(_factorIndex)
             Else
-               _covariance(_factorIndex, 1) = _model.Mat.AxxEv(_factorIndex)
+               _covariance(_factorIndex, 1) = _model.Mat.CrossProductEigenvalues(_factorIndex)
             End If
 
             ' Per-variable divisor, reset for each variable, so each printed column sums to 100
@@ -167,8 +167,8 @@ Friend NotInheritable Partial Class RegressionReport6
                      _azimuth += _model.Mat.CorrEvC(_factorIndex, _currentRow) ^ 2 / _model.Mat.CorrEv(_currentRow)
                   End If
                Else
-                  If _model.Mat.AxxEv(_factorIndex) > 0.0# Then
-                     _azimuth += _model.Mat.AxxEvC(_factorIndex, _currentRow) ^ 2 / _model.Mat.AxxEv(_currentRow)
+                  If _model.Mat.CrossProductEigenvalues(_factorIndex) > 0.0# Then
+                     _azimuth += _model.Mat.CrossProductEigenvectors(_factorIndex, _currentRow) ^ 2 / _model.Mat.CrossProductEigenvalues(_currentRow)
                   End If
                End If
             Next _currentRow
@@ -184,8 +184,8 @@ Friend NotInheritable Partial Class RegressionReport6
                         _covariance(_currentRow, _factorIndex + .FixedColumn) = _model.Mat.CorrEvC(_factorIndex, _currentRow) ^ 2 / _model.Mat.CorrEv(_currentRow) / _azimuth * 100.0#
                      End If
                   Else
-                     If _model.Mat.AxxEv(_currentRow) > 0.0# Then
-                        _covariance(_currentRow, _factorIndex + .FixedColumn) = _model.Mat.AxxEvC(_factorIndex, _currentRow) ^ 2 / _model.Mat.AxxEv(_currentRow) / _azimuth * 100.0#
+                     If _model.Mat.CrossProductEigenvalues(_currentRow) > 0.0# Then
+                        _covariance(_currentRow, _factorIndex + .FixedColumn) = _model.Mat.CrossProductEigenvectors(_factorIndex, _currentRow) ^ 2 / _model.Mat.CrossProductEigenvalues(_currentRow) / _azimuth * 100.0#
                      End If
                   End If
                Else

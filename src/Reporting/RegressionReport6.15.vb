@@ -45,10 +45,10 @@ Namespace Reporting
                             _rowValues2(4) = ListSamples.FormatNumberValue(_model.NAX - 1 + _model.Mat.TvBeta(_rowIndex) * _model.Mat.TvBeta(_rowIndex), _model.Fmt(12))
                         End If
                         _rowValues2(5) = ListSamples.FormatNumberValue(_model.Mat.TpBeta(_rowIndex), _model.Fmt(8))
-                        If _model.Mat.vif(_rowIndex) > 0.0# Then
+                        If _model.Mat.VarianceInflation(_rowIndex) > 0.0# Then
                             ' The guard keeps the division from failing when vif is zero. A vif of
                             ' 4 prints 1 - 1/4 = 0.75.
-                            _rowValues2(6) = ListSamples.FormatNumberValue(1 - 1.0# / _model.Mat.vif(_rowIndex), _model.Fmt(8))
+                            _rowValues2(6) = ListSamples.FormatNumberValue(1 - 1.0# / _model.Mat.VarianceInflation(_rowIndex), _model.Fmt(8))
                         End If
                     End If
                 End If
@@ -112,7 +112,7 @@ Namespace Reporting
                 If _reportMode = 1 Then
                     _depth += _model.Mat.CorrEv(_rowIndex)
                 Else
-                    _depth += _model.Mat.AxxEv(_rowIndex)
+                    _depth += _model.Mat.CrossProductEigenvalues(_rowIndex)
                 End If
             Next
             ' These are reset on every call so a second report does not add to the first.
@@ -123,7 +123,7 @@ Namespace Reporting
                 If _reportMode = 1 Then
                     _covariance(_rowIndex, 1) = _model.Mat.CorrEv(_rowIndex)
                 Else
-                    _covariance(_rowIndex, 1) = _model.Mat.AxxEv(_rowIndex)
+                    _covariance(_rowIndex, 1) = _model.Mat.CrossProductEigenvalues(_rowIndex)
                 End If
                 ' If the eigenvalues do not sum above zero, the percent and cumulative columns
                 ' keep the zeros that ReDim gave them.

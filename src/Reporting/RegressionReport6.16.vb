@@ -152,13 +152,13 @@ Partial Friend NotInheritable Class RegressionReport6
          ' filled.
          _rowValues2 = New Object(6) {}
          _rowValues2(1) = _model.Mdl.XLab(_rowIndex)
-         _rowValues2(2) = ListSamples.FormatNumberValue(_model.Mat.vif(_rowIndex),_model.Fmt(8))
+         _rowValues2(2) = ListSamples.FormatNumberValue(_model.Mat.VarianceInflation(_rowIndex),_model.Fmt(8))
          ' R-squared is 1 - 1/VIF and tolerance is 1/VIF; VIF 4 gives R-squared 0.75 and tolerance
          ' 0.25. When VIF is zero or negative, both cells stay empty, which also avoids dividing
          ' by zero.
-         If _model.Mat.vif(_rowIndex) > 0.0 Then
-            _rowValues2(3) = ListSamples.FormatNumberValue(1.0 - 1.0 / _model.Mat.vif(_rowIndex),_model.Fmt(2))
-            _rowValues2(4) = ListSamples.FormatNumberValue(1.0 - (1.0 - 1.0 / _model.Mat.vif(_rowIndex)),_model.Fmt(2))
+         If _model.Mat.VarianceInflation(_rowIndex) > 0.0 Then
+            _rowValues2(3) = ListSamples.FormatNumberValue(1.0 - 1.0 / _model.Mat.VarianceInflation(_rowIndex),_model.Fmt(2))
+            _rowValues2(4) = ListSamples.FormatNumberValue(1.0 - (1.0 - 1.0 / _model.Mat.VarianceInflation(_rowIndex)),_model.Fmt(2))
          End If
          _rowValues2(5) = ListSamples.FormatNumberValue(_model.Mat.InvDiag(_rowIndex),_model.Fmt(13))
          AutoReportModule.AddModelRow(5,_model.SkipChars,_rowValues2,ZeroPad,_reportWriter)

@@ -193,7 +193,7 @@ Partial Friend NotInheritable Class RegressionReport6
 				If GlobalSettings.CurrentProcDataStorage.IsEnabled(17) Then
 					For _rowIndex = 1 To _model.NAX + Math.Abs(_model.Mdl.Intercept)
 						For DataIndex = 1 To _model.NAX + Math.Abs(_model.Mdl.Intercept)
-							ProcDataHelpers.StoreDouble(_model.Mat.XXI(_rowIndex, DataIndex), DataIndex, 17, _rowIndex - 1)
+							ProcDataHelpers.StoreDouble(_model.Mat.PredictorInverse(_rowIndex, DataIndex), DataIndex, 17, _rowIndex - 1)
 						Next
 					Next
 				End If
@@ -203,7 +203,7 @@ Partial Friend NotInheritable Class RegressionReport6
 							' A negative MSE writes the missing marker instead of a scaled
 							' covariance.
 							If _model.MSE >= 0.0# Then
-								ProcDataHelpers.StoreDouble(_model.Mat.XXI(_rowIndex, DataIndex) * _model.MSE, DataIndex, 18, _rowIndex - 1)
+								ProcDataHelpers.StoreDouble(_model.Mat.PredictorInverse(_rowIndex, DataIndex) * _model.MSE, DataIndex, 18, _rowIndex - 1)
 							Else
 								ProcDataHelpers.StoreDouble(-1.7E+308, DataIndex, 18, _rowIndex - 1)
 							End If

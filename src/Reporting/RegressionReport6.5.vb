@@ -39,8 +39,8 @@ Partial Friend NotInheritable Class RegressionReport6
             If _rowNumber > 0 AndAlso _leftMargin > 0 Then
                 ' This guard skips the F test when R-squared is 1, which would divide by zero. For
                 ' example, R-squared 0.3 with df 2 and 47 gives (0.3/2)/(0.7/47) ≈ 10.07.
-                If 1 - _model.Mat.Sqr2(_rowIndex) > 0 Then
-                    _axisMin = _model.Mat.Sqr2(_rowIndex) / _rowNumber / ((1 - _model.Mat.Sqr2(_rowIndex)) / _leftMargin)
+                If 1 - _model.Mat.SquaredR2(_rowIndex) > 0 Then
+                    _axisMin = _model.Mat.SquaredR2(_rowIndex) / _rowNumber / ((1 - _model.Mat.SquaredR2(_rowIndex)) / _leftMargin)
                     _axisMax = 1 - DistributionFunctions.FDistributionCdf(_axisMin, _rowNumber, _leftMargin)
                 End If
             End If
@@ -50,15 +50,15 @@ Partial Friend NotInheritable Class RegressionReport6
                     ' This tests the R-squared still to be gained from the remaining NAX minus
                     ' block predictors against the full-model error. For example, (0.5 - 0.3)/2
                     ' divided by (0.5/45) gives 9.0.
-                    _axisStep = (_model.RSquare - _model.Mat.Sqr2(_rowIndex)) / _remainingDf / ((1 - _model.RSquare) / _errorDf)
+                    _axisStep = (_model.RSquare - _model.Mat.SquaredR2(_rowIndex)) / _remainingDf / ((1 - _model.RSquare) / _errorDf)
                     _changeProbability = 1 - DistributionFunctions.FDistributionCdf(_axisStep, _remainingDf, _errorDf)
                 End If
             End If
 
-            _rowValues2(2) = ListSamples.FormatNumberValue(_model.Mat.Sqr2(_rowIndex), _model.Fmt(2))
+            _rowValues2(2) = ListSamples.FormatNumberValue(_model.Mat.SquaredR2(_rowIndex), _model.Fmt(2))
             _rowValues2(3) = ListSamples.FormatNumberValue(_axisMin, _model.Fmt(12))
             _rowValues2(4) = ListSamples.FormatNumberValue(_axisMax, _model.Fmt(8))
-            _rowValues2(5) = ListSamples.FormatNumberValue(_model.RSquare - _model.Mat.Sqr2(_rowIndex), _model.Fmt(2))
+            _rowValues2(5) = ListSamples.FormatNumberValue(_model.RSquare - _model.Mat.SquaredR2(_rowIndex), _model.Fmt(2))
             _rowValues2(6) = ListSamples.FormatNumberValue(_axisStep, _model.Fmt(12))
             _rowValues2(7) = ListSamples.FormatNumberValue(_changeProbability, _model.Fmt(8))
 

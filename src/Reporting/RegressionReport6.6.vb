@@ -52,14 +52,14 @@ Friend NotInheritable Partial Class RegressionReport6
          ' term. Slot 0 is never filled.
          ReDim _rowValues2(6)
          _rowValues2(1) = _model.Mdl.XLab(_rowIndex)
-         _rowValues2(2) = ListSamples.FormatNumberValue(_model.Mat.Sqr2(_rowIndex), _model.Fmt(2))
+         _rowValues2(2) = ListSamples.FormatNumberValue(_model.Mat.SquaredR2(_rowIndex), _model.Fmt(2))
          ' This guard skips the shares when the total is zero or negative, which avoids dividing
          ' by zero. In that case cells 3 and 4 stay Nothing.
          If _model.SSTotal > 0 Then
             _rowValues2(3) = ListSamples.FormatNumberValue(_model.Mat.IncSeqSS(_rowIndex) / _model.SSTotal, _model.Fmt(2))
             _rowValues2(4) = ListSamples.FormatNumberValue(_model.Mat.LastSS(_rowIndex) / _model.SSTotal, _model.Fmt(2))
          End If
-         _rowValues2(5) = ListSamples.FormatNumberValue(_model.Mat.Smpr2(_rowIndex), _model.Fmt(2))
+         _rowValues2(5) = ListSamples.FormatNumberValue(_model.Mat.SamplePartialR2(_rowIndex), _model.Fmt(2))
          ' The partial correlation is squared here, for example 0.6 becomes 0.36. The next table
          ' prints it unsquared.
          _rowValues2(6) = ListSamples.FormatNumberValue(_model.Mat.PartialCorr(_rowIndex) ^ 2, _model.Fmt(2))
@@ -95,7 +95,7 @@ Friend NotInheritable Partial Class RegressionReport6
          _rowValues2(1) = _model.Mdl.XLab(_rowIndex)
          ' Sqr2 is multiplied by SSTotal here, while WriteReport2 prints it unscaled. For example,
          ' 0.25 with SSTotal 400 prints as 100.
-         _rowValues2(2) = ListSamples.FormatNumberValue(_model.Mat.Sqr2(_rowIndex) * _model.SSTotal, _model.Fmt(6))
+         _rowValues2(2) = ListSamples.FormatNumberValue(_model.Mat.SquaredR2(_rowIndex) * _model.SSTotal, _model.Fmt(6))
          ' These are raw sums with no division, so they need no SSTotal guard. They use Fmt(6)
          ' instead of Fmt(2).
          _rowValues2(3) = ListSamples.FormatNumberValue(_model.Mat.IncSeqSS(_rowIndex), _model.Fmt(6))

@@ -91,13 +91,13 @@ Namespace Reporting
                 ' Slots 1 to 5 are filled and slot 0 is not used. Five columns are passed on.
                 Dim RowData(8) As Object
                 RowData(1) = MR.Mdl.XLab(c)
-                RowData(2) = ListSamples.FormatNumberValue(MR.Mat.vif(c), MR.Fmt(22))
+                RowData(2) = ListSamples.FormatNumberValue(MR.Mat.VarianceInflation(c), MR.Fmt(22))
                 ' Values of 0 or below are skipped to avoid dividing by zero, and cells 3 and 4
                 ' stay empty. For example, VIF 4 gives R-squared 0.75 and cell 4 gives 0.25, which
                 ' is 1/VIF.
-                If (MR.Mat.vif(c) > 0.0#) Then
-                    RowData(3) = ListSamples.FormatNumberValue(1 - 1 / MR.Mat.vif(c), MR.Fmt(2))
-                    RowData(4) = ListSamples.FormatNumberValue(1 - (1 - 1 / MR.Mat.vif(c)), MR.Fmt(23))
+                If (MR.Mat.VarianceInflation(c) > 0.0#) Then
+                    RowData(3) = ListSamples.FormatNumberValue(1 - 1 / MR.Mat.VarianceInflation(c), MR.Fmt(2))
+                    RowData(4) = ListSamples.FormatNumberValue(1 - (1 - 1 / MR.Mat.VarianceInflation(c)), MR.Fmt(23))
                 End If
                 RowData(5) = ListSamples.FormatNumberValue(MR.Mat.InvDiag(c), MR.Fmt(13))
                 AutoReportModule.AddModelRow(5, MR.SkipChars, RowData, MR.Dbl, he)

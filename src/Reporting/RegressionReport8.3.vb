@@ -369,7 +369,7 @@ Partial Friend NotInheritable Class RegressionReport8
 
 						For Ms14 = 1 To MyModel.NAX + Math.Abs(MyModel.Mdl.Intercept)
 
-							ProcDataHelpers.StoreDouble(MyModel.Mat.XXI(ms13, Ms14), Ms14, 17, ms13 - 1)
+							ProcDataHelpers.StoreDouble(MyModel.Mat.PredictorInverse(ms13, Ms14), Ms14, 17, ms13 - 1)
 
 						Next
 
@@ -385,7 +385,7 @@ Partial Friend NotInheritable Class RegressionReport8
 
 							If MyModel.MSE >= 0.0# Then
 
-								ProcDataHelpers.StoreDouble(MyModel.Mat.XXI(ms13, Ms14) * MyModel.MSE, Ms14, 18, ms13 - 1)
+								ProcDataHelpers.StoreDouble(MyModel.Mat.PredictorInverse(ms13, Ms14) * MyModel.MSE, Ms14, 18, ms13 - 1)
 
 							Else
 

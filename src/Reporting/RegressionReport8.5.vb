@@ -34,14 +34,14 @@ Partial Friend NotInheritable Class RegressionReport8
             k = k + 1
             ReDim Cells(7)
             Cells(1) = model.Mdl.XLab(Row)
-            Cells(2) = ListSamples.FormatNumberValue(model.Mat.Sqr2(Row), model.Fmt(2))
+            Cells(2) = ListSamples.FormatNumberValue(model.Mat.SquaredR2(Row), model.Fmt(2))
             ' A zero total sum of squares would make these ratios divide by zero. Both cells stay
             ' empty instead.
             If model.SSTotal > 0.0! Then
                 Cells(3) = ListSamples.FormatNumberValue(model.Mat.IncSeqSS(Row) / model.SSTotal, model.Fmt(2))
                 Cells(4) = ListSamples.FormatNumberValue(model.Mat.LastSS(Row) / model.SSTotal, model.Fmt(2))
             End If
-            Cells(5) = ListSamples.FormatNumberValue(model.Mat.Smpr2(Row), model.Fmt(2))
+            Cells(5) = ListSamples.FormatNumberValue(model.Mat.SamplePartialR2(Row), model.Fmt(2))
             Cells(6) = ListSamples.FormatNumberValue(model.Mat.PartialCorr(Row) ^ 2, model.Fmt(2))
             Call AutoReportModule.AddModelRow(6, model.SkipChars, Cells, model.Dbl, report)
         Next Xi

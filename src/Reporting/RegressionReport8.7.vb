@@ -223,8 +223,8 @@ Partial Friend NotInheritable Class RegressionReport8
       C = TmpMR.IC(I, I)
       ' The standard deviation is Sqrt(AX / (N - 1)). With AX = 18 and N = 10 it is Sqrt(2) =
       ' 1.414. A non-positive AX or N of 1 or less gets the -1.7E+308 marker instead.
-      If TmpMR.Mat.AX(R, C) > 0 And TmpMR.N > 1 Then
-        Z(4) = ListSamples.FormatNumberValue(Math.Sqrt(Math.Abs(TmpMR.Mat.AX(R, C) / (TmpMR.N - 1))), TmpMR.Fmt(9))
+      If TmpMR.Mat.ScaledMatrix(R, C) > 0 And TmpMR.N > 1 Then
+        Z(4) = ListSamples.FormatNumberValue(Math.Sqrt(Math.Abs(TmpMR.Mat.ScaledMatrix(R, C) / (TmpMR.N - 1))), TmpMR.Fmt(9))
       Else
         Z(4) = -1.7E+308
       End If

@@ -90,8 +90,8 @@ Partial Friend NotInheritable Class RegressionReportWriter
                 _sortOrder = _modelResult.IC(_termNumber, _termNumber)
                 ' SD = √(AX/(N−1)), e.g. AX = 18 and N = 10 give √2 ≈ 1.414. It needs AX > 0 and N
                 ' > 1; any other case stores -1.7E+308 in the cell.
-                If _modelResult.Mat.AX(_groupIndex, _sortOrder) > 0 And _modelResult.N > 1 Then
-                    _rowValues2(4) = ListSamples.FormatNumberValue(Sqrt(Abs(_modelResult.Mat.AX(_groupIndex, _sortOrder) / (_modelResult.N - 1))), _modelResult.FmtMean)
+                If _modelResult.Mat.ScaledMatrix(_groupIndex, _sortOrder) > 0 And _modelResult.N > 1 Then
+                    _rowValues2(4) = ListSamples.FormatNumberValue(Sqrt(Abs(_modelResult.Mat.ScaledMatrix(_groupIndex, _sortOrder) / (_modelResult.N - 1))), _modelResult.FmtMean)
                 Else
                     _rowValues2(4) = -1.7E+308
                 End If

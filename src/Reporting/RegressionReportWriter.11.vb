@@ -120,7 +120,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
                 If _matrixKind = 1 Then
                     _resultMatrix(_outerIndex, 1) = _modelResult.Mat.CorrEv(_outerIndex)
                 Else
-                    _resultMatrix(_outerIndex, 1) = _modelResult.Mat.AxxEv(_outerIndex)
+                    _resultMatrix(_outerIndex, 1) = _modelResult.Mat.CrossProductEigenvalues(_outerIndex)
                 End If
                 '  Compute the percent of variance explained
                 _cellWidth = 0.0#
@@ -130,7 +130,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
                     If _matrixKind = 1 Then
                         If _modelResult.Mat.CorrEv(_innerIndex) > 0.0# Then _cellWidth = _cellWidth + (_modelResult.Mat.CorrEvC(_outerIndex, _innerIndex)) ^ 2 / _modelResult.Mat.CorrEv(_innerIndex)
                     Else
-                        If _modelResult.Mat.AxxEv(_innerIndex) > 0.0# Then _cellWidth = _cellWidth + (_modelResult.Mat.AxxEvC(_outerIndex, _innerIndex)) ^ 2 / _modelResult.Mat.AxxEv(_innerIndex)
+                        If _modelResult.Mat.CrossProductEigenvalues(_innerIndex) > 0.0# Then _cellWidth = _cellWidth + (_modelResult.Mat.CrossProductEigenvectors(_outerIndex, _innerIndex)) ^ 2 / _modelResult.Mat.CrossProductEigenvalues(_innerIndex)
                     End If
                 Next _innerIndex
 
@@ -146,7 +146,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
                             ' (_outerIndex), the transpose of the eigenvector indexing.
                             If _modelResult.Mat.CorrEv(_innerIndex) > 0.0# Then _resultMatrix(_innerIndex, _outerIndex + _matPrinter.FixedColumn) = ((_modelResult.Mat.CorrEvC(_outerIndex, _innerIndex)) ^ 2 / _modelResult.Mat.CorrEv(_innerIndex)) / _cellWidth * 100.0#
                         Else
-                            If _modelResult.Mat.AxxEv(_innerIndex) > 0.0# Then _resultMatrix(_innerIndex, _outerIndex + _matPrinter.FixedColumn) = ((_modelResult.Mat.AxxEvC(_outerIndex, _innerIndex)) ^ 2 / _modelResult.Mat.AxxEv(_innerIndex)) / _cellWidth * 100.0#
+                            If _modelResult.Mat.CrossProductEigenvalues(_innerIndex) > 0.0# Then _resultMatrix(_innerIndex, _outerIndex + _matPrinter.FixedColumn) = ((_modelResult.Mat.CrossProductEigenvectors(_outerIndex, _innerIndex)) ^ 2 / _modelResult.Mat.CrossProductEigenvalues(_innerIndex)) / _cellWidth * 100.0#
                         End If
                     Else
                         '  If the sum is zero return zeros

@@ -134,7 +134,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
                   If .MSE > 0.0 Then _rowValues2(4) = ListSamples.FormatNumberValue((.NAX - 1) + .Mat.TvBeta(_termNumber) * .Mat.TvBeta(_termNumber), .FmtPr)
                   _rowValues2(5) = ListSamples.FormatNumberValue(.Mat.TpBeta(_termNumber), .FmtPr)
                   ' The guard avoids dividing by zero. For example, vif 4 gives 0.75.
-                  If .Mat.vif(_termNumber) > 0.0 Then _rowValues2(6) = ListSamples.FormatNumberValue(1.0# - 1.0# / .Mat.vif(_termNumber), .FmtPr)
+                  If .Mat.VarianceInflation(_termNumber) > 0.0 Then _rowValues2(6) = ListSamples.FormatNumberValue(1.0# - 1.0# / .Mat.VarianceInflation(_termNumber), .FmtPr)
                End If
             End If
 

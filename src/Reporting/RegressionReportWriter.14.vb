@@ -58,7 +58,7 @@ Friend NotInheritable Partial Class RegressionReportWriter
                 If Me._matrixKind = 1 Then
                     Me._gutterWidth = Me._gutterWidth + Me._modelResult.Mat.CorrEv(Me._termNumber)
                 Else
-                    Me._gutterWidth = Me._gutterWidth + Me._modelResult.Mat.AxxEv(Me._termNumber)
+                    Me._gutterWidth = Me._gutterWidth + Me._modelResult.Mat.CrossProductEigenvalues(Me._termNumber)
                 End If
             Next Me._termNumber
             Me._bottomMargin = 0
@@ -74,7 +74,7 @@ Friend NotInheritable Partial Class RegressionReportWriter
                 If Me._matrixKind = 1 Then
                     Me._resultMatrix(Me._termNumber, 1) = Me._modelResult.Mat.CorrEv(Me._termNumber)
                 Else
-                    Me._resultMatrix(Me._termNumber, 1) = Me._modelResult.Mat.AxxEv(Me._termNumber)
+                    Me._resultMatrix(Me._termNumber, 1) = Me._modelResult.Mat.CrossProductEigenvalues(Me._termNumber)
                 End If
                 ' If the total is zero or negative, columns 2 and 3 stay at the zero set by ReDim
                 ' instead of dividing by it.

@@ -28,15 +28,15 @@ Partial Friend NotInheritable Class RegressionReportWriter
             ' term's values. Indices 0 and 6 are not filled here.
             _rowValues2 = New Object(6) {}
             _rowValues2(1) = _modelResult.Mdl.XLab(_termNumber)
-            _rowValues2(2) = ListSamples.FormatNumberValue(_modelResult.Mat.vif(_termNumber), _modelResult.FmtCorr)
+            _rowValues2(2) = ListSamples.FormatNumberValue(_modelResult.Mat.VarianceInflation(_termNumber), _modelResult.FmtCorr)
 
-            If (_modelResult.Mat.vif(_termNumber) > 0.0) Then
+            If (_modelResult.Mat.VarianceInflation(_termNumber) > 0.0) Then
                 ' The R-squared of this term regressed on the other terms is 1 - 1/VIF, so a VIF
                 ' of 4 gives 0.75. The guard above keeps a zero VIF out of the division; with a
                 ' VIF of zero or below, cells 3 and 4 stay empty.
-                _rowValues2(3) = ListSamples.FormatNumberValue(1 - (1 / _modelResult.Mat.vif(_termNumber)), _modelResult.FmtCorr)
+                _rowValues2(3) = ListSamples.FormatNumberValue(1 - (1 / _modelResult.Mat.VarianceInflation(_termNumber)), _modelResult.FmtCorr)
                 ' Tolerance is 1 - R-squared, which works out to 1/VIF, so a VIF of 4 gives 0.25.
-                _rowValues2(4) = ListSamples.FormatNumberValue(1 - (1 - (1 / _modelResult.Mat.vif(_termNumber))), _modelResult.FmtCorr)
+                _rowValues2(4) = ListSamples.FormatNumberValue(1 - (1 - (1 / _modelResult.Mat.VarianceInflation(_termNumber))), _modelResult.FmtCorr)
             End If
 
             ' This value is stored unformatted, unlike the other numeric cells.

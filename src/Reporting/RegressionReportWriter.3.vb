@@ -238,7 +238,7 @@ Namespace Reporting
                         For _mappedIndex = 1 To _modelResult.NAX + Math.Abs(_modelResult.Mdl.Intercept)
                             ' Each matrix row goes to sheet row _mappedIndex, and each term to
                             ' column FCol + term - 1.
-                            ProcDataHelpers.WriteDoubleCell(_modelResult.Mat.XXI(_termNumber, _mappedIndex), _mappedIndex, _modelResult.S.SV(17).FCol + _termNumber - 1)
+                            ProcDataHelpers.WriteDoubleCell(_modelResult.Mat.PredictorInverse(_termNumber, _mappedIndex), _mappedIndex, _modelResult.S.SV(17).FCol + _termNumber - 1)
                         Next
 
                     Next
@@ -253,7 +253,7 @@ Namespace Reporting
                             ' covariance.
                             If (_modelResult.MSE >= 0.0#) Then
 
-                                Temp = _modelResult.Mat.XXI(_termNumber, _mappedIndex) * _modelResult.MSE
+                                Temp = _modelResult.Mat.PredictorInverse(_termNumber, _mappedIndex) * _modelResult.MSE
                                 ProcDataHelpers.WriteDoubleCell(Temp, _mappedIndex, _modelResult.S.SV(18).FCol + _termNumber - 1)
                             Else
 

@@ -36,9 +36,9 @@ Partial Friend NotInheritable Class RegressionReportWriter
             _rSquareStatistic = -1.7E+308
             _rSquareProbability = -1.7E+308
 
-            If _plotHeight > 0 AndAlso _errorDfForTerm > 0 AndAlso (1 - _modelResult.Mat.Sqr2(_termNumber)) > 0 Then
+            If _plotHeight > 0 AndAlso _errorDfForTerm > 0 AndAlso (1 - _modelResult.Mat.SquaredR2(_termNumber)) > 0 Then
                 ' Example: Sqr2=0.4, k=2 and error df 20 give F = (0.4/2)/(0.6/20) = 6.67.
-                _axisMin = _modelResult.Mat.Sqr2(_termNumber) / _plotHeight / ((1 - _modelResult.Mat.Sqr2(_termNumber)) / _errorDfForTerm)
+                _axisMin = _modelResult.Mat.SquaredR2(_termNumber) / _plotHeight / ((1 - _modelResult.Mat.SquaredR2(_termNumber)) / _errorDfForTerm)
                 _sqr2Probability = 1 - DistributionFunctions.FDistributionCdf(_axisMin, _plotHeight, _errorDfForTerm)
             End If
 
@@ -46,12 +46,12 @@ Partial Friend NotInheritable Class RegressionReportWriter
             If _labelOffset > 0 AndAlso _axisMax > 0 AndAlso (1 - _modelResult.RSquare) > 0 Then
                 ' Example: RSquare=0.6, Sqr2=0.4, NAX=4, k=2 and DFe=18 give F = (0.2/2)/(0.4/18)
                 ' = 4.5. For the last term _labelOffset is 0, so this test is skipped.
-                _rSquareStatistic = (_modelResult.RSquare - _modelResult.Mat.Sqr2(_termNumber)) / _labelOffset / ((1 - _modelResult.RSquare) / _axisMax)
+                _rSquareStatistic = (_modelResult.RSquare - _modelResult.Mat.SquaredR2(_termNumber)) / _labelOffset / ((1 - _modelResult.RSquare) / _axisMax)
                 _rSquareProbability = 1 - DistributionFunctions.FDistributionCdf(_rSquareStatistic, _labelOffset, _axisMax)
             End If
 
-            _rowValues2(2) = ListSamples.FormatNumberValue(_modelResult.Mat.Sqr2(_termNumber), _modelResult.FmtCorr)
-            _rowValues2(3) = ListSamples.FormatNumberValue(_modelResult.RSquare - _modelResult.Mat.Sqr2(_termNumber), _modelResult.FmtCorr)
+            _rowValues2(2) = ListSamples.FormatNumberValue(_modelResult.Mat.SquaredR2(_termNumber), _modelResult.FmtCorr)
+            _rowValues2(3) = ListSamples.FormatNumberValue(_modelResult.RSquare - _modelResult.Mat.SquaredR2(_termNumber), _modelResult.FmtCorr)
             _rowValues2(4) = ListSamples.FormatNumberValue(_axisMin, _modelResult.FmtT)
             _rowValues2(5) = ListSamples.FormatNumberValue(_sqr2Probability, _modelResult.FmtPr)
             _rowValues2(6) = ListSamples.FormatNumberValue(_rSquareStatistic, _modelResult.FmtT)
@@ -103,14 +103,14 @@ Partial Friend NotInheritable Class RegressionReportWriter
             ReDim _rowValues2(6)
             _rowValues2(1) = _modelResult.Mdl.XLab(_termNumber)
             'The square of the partial correlation (the R-squared change) is reported rather than just the partial correlation.
-            _rowValues2(2) = ListSamples.FormatNumberValue(_modelResult.Mat.Sqr2(_termNumber), _modelResult.FmtCorr)
+            _rowValues2(2) = ListSamples.FormatNumberValue(_modelResult.Mat.SquaredR2(_termNumber), _modelResult.FmtCorr)
             ' Without SSTotal > 0 the proportions would divide by zero. Columns 3 and 4 are then
             ' left empty for that row.
             If (_modelResult.SSTotal > 0) Then
                 _rowValues2(3) = ListSamples.FormatNumberValue(_modelResult.Mat.IncSeqSS(_termNumber) / _modelResult.SSTotal, _modelResult.FmtCorr)
                 _rowValues2(4) = ListSamples.FormatNumberValue(_modelResult.Mat.LastSS(_termNumber) / _modelResult.SSTotal, _modelResult.FmtCorr)
             End If
-            _rowValues2(5) = ListSamples.FormatNumberValue(_modelResult.Mat.Smpr2(_termNumber), _modelResult.FmtCorr)
+            _rowValues2(5) = ListSamples.FormatNumberValue(_modelResult.Mat.SamplePartialR2(_termNumber), _modelResult.FmtCorr)
             ' The partial correlation is squared here, while the mean-square table shows it
             ' unsquared.
             _rowValues2(6) = ListSamples.FormatNumberValue(Math.Pow(_modelResult.Mat.PartialCorr(_termNumber), 2), _modelResult.FmtCorr)
@@ -136,7 +136,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
             _rowValues2(1) = _modelResult.Mdl.XLab(_termNumber)
             ' Sqr2 times SSTotal turns the cumulative R-square back into a sum of squares. For
             ' example, 0.4 of 250 is 100.
-            _rowValues2(2) = ListSamples.FormatNumberValue(_modelResult.Mat.Sqr2(_termNumber) * _modelResult.SSTotal, _modelResult.FmtMS)
+            _rowValues2(2) = ListSamples.FormatNumberValue(_modelResult.Mat.SquaredR2(_termNumber) * _modelResult.SSTotal, _modelResult.FmtMS)
             ' These are raw sums of squares, not the proportions of SSTotal shown in the
             ' incremental table.
             _rowValues2(3) = ListSamples.FormatNumberValue(_modelResult.Mat.IncSeqSS(_termNumber), _modelResult.FmtMS)

@@ -18,14 +18,14 @@ Module RobustFitter
             Dim1.BuiltFlag = 0
             Dim1.Warning = ""
 
-            ReDim .Mat.AX(Dim1.MaxRIndex, Dim1.MaxCIndex)
-            ReDim .Mat.A(Dim1.MaxRIndex, Dim1.MaxCIndex)
-            ReDim .Mat.C(Dim1.MaxRIndex, Dim1.MaxCIndex)
-            ReDim .Mat.XX(Dim1.MaxRIndex, Dim1.MaxCIndex)
+            ReDim .Mat.ScaledMatrix(Dim1.MaxRIndex, Dim1.MaxCIndex)
+            ReDim .Mat.DataMatrix(Dim1.MaxRIndex, Dim1.MaxCIndex)
+            ReDim .Mat.ConstraintMatrix(Dim1.MaxRIndex, Dim1.MaxCIndex)
+            ReDim .Mat.PredictorMatrix(Dim1.MaxRIndex, Dim1.MaxCIndex)
             ' ReDim zeroes every array, so Mean starts at 0 as the running update below requires.
             ReDim .Mat.Mean(Dim1.MC)
             ReDim .Mat.Beta(Dim1.MC)
-            ReDim .Mat.Iss(Dim1.MC)
+            ReDim .Mat.IncSeqSS(Dim1.MC)
             'get descriptive statistics
             ReDim .Mat.MinHold(Dim1.MC)
             ReDim .Mat.MaxHold(Dim1.MC)
@@ -33,14 +33,14 @@ Module RobustFitter
             ReDim .Mat.StdBeta(Dim1.MC) 'Standardized beta
             ReDim .Mat.TvBeta(Dim1.MC)
             ReDim .Mat.TpBeta(Dim1.MC)
-            ReDim .Mat.Sqr2(Dim1.MC) 'squared multiple r as explan var
-            ReDim .Mat.Smpr2(Dim1.MC)
+            ReDim .Mat.SquaredR2(Dim1.MC) 'squared multiple r as explan var
+            ReDim .Mat.SamplePartialR2(Dim1.MC)
             ReDim .Mat.InvDiag(Dim1.MC)
             ReDim .Mat.SimpleCorr(Dim1.MC)
             ReDim .Mat.PartialCorr(Dim1.MC)
             ReDim .Mat.IncSeqSS(Dim1.MC)
             ReDim .Mat.LastSS(Dim1.MC)
-            ReDim .Mat.vif(Dim1.MC)
+            ReDim .Mat.VarianceInflation(Dim1.MC)
         End With
 
         Dim1.N = 0
@@ -178,7 +178,7 @@ Module RobustFitter
                             Dim A, B As Integer
                             A = Dim1.IR(Mn2, Mn)
                             B = Dim1.IC(Mn2, Mn)
-                            Dim1.Mat.AX(A, B) += Dim1.Si * (ObsRec.Xd(Mn2) - Dim1.Mat.Mean(Mn2))
+                            Dim1.Mat.ScaledMatrix(A, B) += Dim1.Si * (ObsRec.Xd(Mn2) - Dim1.Mat.Mean(Mn2))
 
                         Next Var2
 

@@ -85,15 +85,15 @@ Partial Public NotInheritable Class Props2corr2014
                 Call AutoReportModule.ResetPageTitle(_header.Ptt)
 
                 _crossTab.NumBreakVars = 0
-                With _crossTab.Bp(1)
+                With _crossTab.BreakParams(1)
                     .Freq.VarNo = 0
                     .NumVars = 1
                     .VariableNames = 0
                     .ValueLabels = 0
                 End With
-                _crossTab.Bp(2) = CType(_crossTab.Bp(1).Clone, Reporting2.BreakParmType)
+                _crossTab.BreakParams(2) = CType(_crossTab.BreakParams(1).Clone, Reporting2.BreakParmType)
                 ' With NumVars 1, Break is resized to indices 0 and 1.
-                ReDim Preserve _crossTab.Break(_crossTab.Bp(1).NumVars)
+                ReDim Preserve _crossTab.Break(_crossTab.BreakParams(1).NumVars)
                 _crossTab.NumRowLevels = 3
                 _crossTab.NumColLevels = 3
                 Call AutoReportModule.ResetDocumentState(_header)
@@ -106,31 +106,31 @@ Partial Public NotInheritable Class Props2corr2014
                 _pageWidth = GlobalSettings.ValueFontSize
                 _pageHeight = GlobalSettings.RightMarginValue
 
-                With _crossTab.Bp(1)
+                With _crossTab.BreakParams(1)
                     .Freq.VarNo = SpecParser.ParseSingleIndex(0, _panelObjects(442).V(0))
                     Call ListSamples.LoadDefaultSizes(.VariableNames, .ValueLabels)
                 End With
 
                 Dim ByItemCount As Integer = 0
                 Dim ByItemLabels(5) As Object
-                Call FactorVariableBuilder.LoadBreakVariables(434, 435, 436, 437, 438, 0, 0, 0, _crossTab.Bp(1), _crossTab.Break, ByItemCount, ByItemLabels, _panelObjects)
+                Call FactorVariableBuilder.LoadBreakVariables(434, 435, 436, 437, 438, 0, 0, 0, _crossTab.BreakParams(1), _crossTab.Break, ByItemCount, ByItemLabels, _panelObjects)
                 ' The clone is taken after LoadBreakVariables has filled Bp(1), so Bp(2) starts
                 ' with the same break settings before the row variables are built into it.
-                _crossTab.Bp(2) = CType(_crossTab.Bp(1).Clone, Reporting2.BreakParmType)
+                _crossTab.BreakParams(2) = CType(_crossTab.BreakParams(1).Clone, Reporting2.BreakParmType)
                 Dim ByVarCounts(2) As Integer
-                Call FactorVariableBuilder.BuildYVariablesSimple(0, 0, 0, 0, 0, 0, 421, 0, 0, 456, _crossTab.Bp(1), _crossTab.ByCvars, _
+                Call FactorVariableBuilder.BuildYVariablesSimple(0, 0, 0, 0, 0, 0, 421, 0, 0, 456, _crossTab.BreakParams(1), _crossTab.ByCvars, _
                     ByVarCounts(1), XByVar1, ByItemCount, ByItemLabels, _panelObjects)
-                Call FactorVariableBuilder.BuildYVariablesSimple(0, 0, 0, 0, 0, 0, 426, 0, 0, 456, _crossTab.Bp(2), _crossTab.ByRvars, _
+                Call FactorVariableBuilder.BuildYVariablesSimple(0, 0, 0, 0, 0, 0, 426, 0, 0, 456, _crossTab.BreakParams(2), _crossTab.ByRvars, _
                     ByVarCounts(2), YByVar1, ByItemCount, ByItemLabels, _panelObjects)
 
                 ' With no column or no row variables nothing is computed, and FormError is shown
                 ' through Finished.
-                If _crossTab.Bp(1).NumYVars <= 0 Then
+                If _crossTab.BreakParams(1).NumYVars <= 0 Then
                     _crossTab.FormError = StringTable.ReadString(1294175)
                     _crossTab.ErrorFlag = 1
                     GoTo Finished
                 End If
-                If _crossTab.Bp(2).NumYVars <= 0 Then
+                If _crossTab.BreakParams(2).NumYVars <= 0 Then
                     _crossTab.FormError = StringTable.ReadString(1294272)
                     _crossTab.ErrorFlag = 1
                     GoTo Finished
@@ -138,13 +138,13 @@ Partial Public NotInheritable Class Props2corr2014
                 Call AutoReportModule.ResetDocumentState(_header)
                 Call AutoReportModule.ResetPageTitle(_header.Ptt)
 
-                _crossTab.NumBreakVars = _crossTab.Bp(1).NumBreakVars
+                _crossTab.NumBreakVars = _crossTab.BreakParams(1).NumBreakVars
                 ' The Break array holds the break variables at 1..NumBreakVars, then the column
                 ' factor at NumBreakVars+1 and the row factor at NumBreakVars+2. For example, 2
                 ' break variables give NumVars 4, ColVar 3 and RowVar 4. ReDim Preserve keeps the
                 ' break factors already loaded.
-                _crossTab.Bp(1).NumVars = _crossTab.NumBreakVars + 2
-                ReDim Preserve _crossTab.Break(_crossTab.Bp(1).NumVars)
+                _crossTab.BreakParams(1).NumVars = _crossTab.NumBreakVars + 2
+                ReDim Preserve _crossTab.Break(_crossTab.BreakParams(1).NumVars)
                 If ByVarCounts(1) > 0 Then Call FactorVariableBuilder.ComputeVariableRanges(ByVarCounts(1), _
                     XByVar1, _crossTab.ByCvars, _
                     _panelForm)
@@ -160,9 +160,9 @@ Partial Public NotInheritable Class Props2corr2014
 
                 ' A Freq.VarNo of 0 means no frequency variable, so the settings line is left
                 ' empty.
-                If _crossTab.Bp(1).Freq.VarNo > 0 Then
+                If _crossTab.BreakParams(1).Freq.VarNo > 0 Then
                     _options.Other = 1
-                    _options.Vs = StringTable.ReadString(970653) & ProcDataHelpers.FormatValueLabel(_crossTab.Bp(1).VariableNames, 0.0, 0, _crossTab.Bp(1).Freq.VarNo)
+                    _options.Vs = StringTable.ReadString(970653) & ProcDataHelpers.FormatValueLabel(_crossTab.BreakParams(1).VariableNames, 0.0, 0, _crossTab.BreakParams(1).Freq.VarNo)
                 Else
                     _options.Other = 0
                     _options.Vs = ""
@@ -170,9 +170,9 @@ Partial Public NotInheritable Class Props2corr2014
                 ' Every column variable is paired with every row variable. Three column and two
                 ' row variables produce six tables. Bp(1).NumYVars counts ByCvars and
                 ' Bp(2).NumYVars counts ByRvars.
-                For YByVar = 1 To _crossTab.Bp(1).NumYVars
+                For YByVar = 1 To _crossTab.BreakParams(1).NumYVars
                     _crossTab.Break(_crossTab.ColVar) = CType(_crossTab.ByCvars(YByVar).Clone, Factors.FactorType)
-                    For XByVar = 1 To _crossTab.Bp(2).NumYVars
+                    For XByVar = 1 To _crossTab.BreakParams(2).NumYVars
                         ' These title lines are cleared for each pair so text from the previous
                         ' pair does not carry over.
                         _header.Ptt.Line2a = ""
@@ -181,19 +181,19 @@ Partial Public NotInheritable Class Props2corr2014
                         _crossTab.Break(_crossTab.RowVar) = CType(_crossTab.ByRvars(XByVar).Clone, Factors.FactorType)
                         ' Checked once per pair, before the computation.
                         Call ChartHelpers.PollForCancel()
-                        Call StatisticsCalculator.BreakMain(_crossTab.Bp(1), _crossTab.Break, _crossTab.BreakValues, _crossTab.BreakCounts, _crossTab.BreakLabels, _crossTab.BreakRows, _panelForm)
+                        Call StatisticsCalculator.BreakMain(_crossTab.BreakParams(1), _crossTab.Break, _crossTab.BreakValues, _crossTab.BreakCounts, _crossTab.BreakLabels, _crossTab.BreakRows, _panelForm)
                         ' For example, 10 breaks give 16 extra rows.
-                        GlobalSettings.CurrentSheetFormat.ExtraRows = _crossTab.Bp(1).NumBreaks + 6
-                        If _crossTab.Bp(1).Freq.VarNo > 0 Then
+                        GlobalSettings.CurrentSheetFormat.ExtraRows = _crossTab.BreakParams(1).NumBreaks + 6
+                        If _crossTab.BreakParams(1).Freq.VarNo > 0 Then
                             _header.Ptt.Line1a = StringTable.ReadString(568275)
-                            _header.Ptt.Line1b = ProcDataHelpers.FormatValueLabel(_crossTab.Bp(1).VariableNames, 0.0, 0, _crossTab.Bp(1).Freq.VarNo)
+                            _header.Ptt.Line1b = ProcDataHelpers.FormatValueLabel(_crossTab.BreakParams(1).VariableNames, 0.0, 0, _crossTab.BreakParams(1).Freq.VarNo)
                         End If
-                        If _crossTab.Bp(1).NumBreakVars > 0 Then _header.Ptt.Line2a = StringTable.ReadString(822335)
+                        If _crossTab.BreakParams(1).NumBreakVars > 0 Then _header.Ptt.Line2a = StringTable.ReadString(822335)
                         Call StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, StringTable.ReadString(1108876))
                         _crossTab.RowVarString = _
-                            ProcDataHelpers.FormatValueLabel(_crossTab.Bp(1).VariableNames, 0.0, 0, _crossTab.ByRvars(XByVar).Var.VarNo)
+                            ProcDataHelpers.FormatValueLabel(_crossTab.BreakParams(1).VariableNames, 0.0, 0, _crossTab.ByRvars(XByVar).Var.VarNo)
                         _crossTab.ColVarString = _
-                            ProcDataHelpers.FormatValueLabel(_crossTab.Bp(1).VariableNames, 0.0, 0, _crossTab.ByCvars(YByVar).Var.VarNo)
+                            ProcDataHelpers.FormatValueLabel(_crossTab.BreakParams(1).VariableNames, 0.0, 0, _crossTab.ByCvars(YByVar).Var.VarNo)
                         _crossTab.SectionAddShort = _crossTab.RowVarString & StringTable.ReadString(536190) & _crossTab.ColVarString
                         Call CrossTab2PrintResults()
                         ' Stops at the first pair that sets ErrorFlag. Tables already printed for

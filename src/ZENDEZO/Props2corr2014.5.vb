@@ -78,7 +78,7 @@ Partial Public NotInheritable Class Props2corr2014
         Source.SetBoldFlags(True, True)
         Source.SectionTitle2 = StringTable.ReadString(732717)
         Source.SectionTreeTitle = _crossTab.SectionAddLong
-        Source.HeaderStyle = _crossTab.Bp(1).ValueLabels
+        Source.HeaderStyle = _crossTab.BreakParams(1).ValueLabels
         Source.Justify = _crossTab.ColumnJustifyType
         Source.WidthMode = _crossTab.ColumnWidthType
         Source.CustomWidthSpec = _crossTab.CustomColumnWidthString
@@ -156,7 +156,7 @@ Partial Public NotInheritable Class Props2corr2014
         '----------------------------------------------------
         'parameter estimate tablulation
         Source.SectionTreeTitle = _crossTab.SectionAddLong
-        Source.HeaderStyle = _crossTab.Bp(1).ValueLabels
+        Source.HeaderStyle = _crossTab.BreakParams(1).ValueLabels
         Source.Justify = _crossTab.ColumnJustifyType
         Source.WidthMode = _crossTab.ColumnWidthType
         Source.CustomWidthSpec = _crossTab.CustomColumnWidthString
