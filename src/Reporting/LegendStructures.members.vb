@@ -151,5 +151,11 @@ Partial Module LegendStructures
         Dim XC, YC, OtherC As Integer
     End Structure
 
+
+    Partial Public Structure PenType
+        ''' <summary>The drawing pen made from these settings; Clone leaves it out.</summary>
+        <NonSerialized()> Public Pen As System.Drawing.Pen
+    End Structure
+
 End Module
 End Namespace
