@@ -464,13 +464,13 @@ Namespace Reporting
                                                     ' group text "Group A", a combining text " - " and a
                                                     ' layer text "Normal" give "Group A - Normal". An
                                                     ' empty combining text joins the two directly.
-                                                    TxT.Text = TemplateOption.Legend.GLab(i).TxT.Text & TemplateOption.Legend.TLab(k).CombiningText & TemplateOption.Legend.TLab(k).TxT.Text
+                                                    TxT.Text = TemplateOption.Legend.GroupLabels(i).TxT.Text & TemplateOption.Legend.TextLabels(k).CombiningText & TemplateOption.Legend.TextLabels(k).TxT.Text
                                                 Case TextLabelOrder.ParamVar
-                                                    TxT.Text = TemplateOption.Legend.TLab(k).TxT.Text & TemplateOption.Legend.TLab(k).CombiningText & TemplateOption.Legend.GLab(i).TxT.Text
+                                                    TxT.Text = TemplateOption.Legend.TextLabels(k).TxT.Text & TemplateOption.Legend.TextLabels(k).CombiningText & TemplateOption.Legend.GroupLabels(i).TxT.Text
                                                 Case TextLabelOrder.Var
-                                                    TxT.Text = TemplateOption.Legend.GLab(i).TxT.Text
+                                                    TxT.Text = TemplateOption.Legend.GroupLabels(i).TxT.Text
                                                 Case TextLabelOrder.Param
-                                                    TxT.Text = TemplateOption.Legend.TLab(k).TxT.Text
+                                                    TxT.Text = TemplateOption.Legend.TextLabels(k).TxT.Text
                                             End Select
 
                                             TemplateOption.Legend.EntryId = TemplateOption.Legend.EntryId + 1
@@ -698,13 +698,13 @@ Namespace Reporting
                                             'set the label text
                                             Select Case TemplateOption.Legend.TextLabels(k).LabelOrder
                                                 Case TextLabelOrder.VarParam
-                                                    TxT.Text = TemplateOption.Legend.GLab(i).TxT.Text & TemplateOption.Legend.TLab(k).CombiningText & TemplateOption.Legend.TLab(k).TxT.Text
+                                                    TxT.Text = TemplateOption.Legend.GroupLabels(i).TxT.Text & TemplateOption.Legend.TextLabels(k).CombiningText & TemplateOption.Legend.TextLabels(k).TxT.Text
                                                 Case TextLabelOrder.ParamVar
-                                                    TxT.Text = TemplateOption.Legend.TLab(k).TxT.Text & TemplateOption.Legend.TLab(k).CombiningText & TemplateOption.Legend.GLab(i).TxT.Text
+                                                    TxT.Text = TemplateOption.Legend.TextLabels(k).TxT.Text & TemplateOption.Legend.TextLabels(k).CombiningText & TemplateOption.Legend.GroupLabels(i).TxT.Text
                                                 Case TextLabelOrder.Var
-                                                    TxT.Text = TemplateOption.Legend.GLab(i).TxT.Text
+                                                    TxT.Text = TemplateOption.Legend.GroupLabels(i).TxT.Text
                                                 Case TextLabelOrder.Param
-                                                    TxT.Text = TemplateOption.Legend.TLab(k).TxT.Text
+                                                    TxT.Text = TemplateOption.Legend.TextLabels(k).TxT.Text
                                             End Select
 
                                             'save the text label width/height/vert space top

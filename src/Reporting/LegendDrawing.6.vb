@@ -517,20 +517,20 @@ Partial Module LegendDrawing
                                         ' with the style.
                                         Select Case BPStruct.Legend.TextLabels(n).LabelOrder
                                             Case 0
-                                                s = BPStruct.Legend.GLab(m).TxT.Text
-                                                Dim CombString As String = BPStruct.Legend.TLab(n).CombiningText
-                                                Dim TLabelString As String = BPStruct.Legend.TLab(n).TxT.Text
+                                                s = BPStruct.Legend.GroupLabels(m).TxT.Text
+                                                Dim CombString As String = BPStruct.Legend.TextLabels(n).CombiningText
+                                                Dim TLabelString As String = BPStruct.Legend.TextLabels(n).TxT.Text
                                                 TextStruct.Text = s + CombString + TLabelString
                                             Case 1
-                                                Dim GLabelString As String = BPStruct.Legend.GLab(m).TxT.Text
-                                                Dim CombString As String = BPStruct.Legend.TLab(n).CombiningText
-                                                Dim TLabelString As String = BPStruct.Legend.TLab(n).TxT.Text
+                                                Dim GLabelString As String = BPStruct.Legend.GroupLabels(m).TxT.Text
+                                                Dim CombString As String = BPStruct.Legend.TextLabels(n).CombiningText
+                                                Dim TLabelString As String = BPStruct.Legend.TextLabels(n).TxT.Text
                                                 TextStruct.Text = TLabelString + CombString + GLabelString
                                             Case 2
-                                                Dim GLabelString As String = BPStruct.Legend.GLab(m).TxT.Text
+                                                Dim GLabelString As String = BPStruct.Legend.GroupLabels(m).TxT.Text
                                                 TextStruct.Text = GLabelString
                                             Case 3
-                                                Dim TLabelString As String = BPStruct.Legend.TLab(n).TxT.Text
+                                                Dim TLabelString As String = BPStruct.Legend.TextLabels(n).TxT.Text
                                                 TextStruct.Text = TLabelString
                                         End Select
 
@@ -860,20 +860,20 @@ Partial Module LegendDrawing
                                         Select Case BPStruct.Legend.TextLabels(n).LabelOrder
 
                                             Case 0
-                                                Dim GLabelString As String = BPStruct.Legend.GLab(m).TxT.Text
-                                                Dim CombString As String = BPStruct.Legend.TLab(n).CombiningText
-                                                Dim TLabelString As String = BPStruct.Legend.TLab(n).TxT.Text
+                                                Dim GLabelString As String = BPStruct.Legend.GroupLabels(m).TxT.Text
+                                                Dim CombString As String = BPStruct.Legend.TextLabels(n).CombiningText
+                                                Dim TLabelString As String = BPStruct.Legend.TextLabels(n).TxT.Text
                                                 TextStruct.Text = GLabelString + CombString + TLabelString
                                             Case 1
-                                                Dim GLabelString As String = BPStruct.Legend.GLab(m).TxT.Text
-                                                Dim CombString As String = BPStruct.Legend.TLab(n).CombiningText
-                                                Dim TLabelString As String = BPStruct.Legend.TLab(n).TxT.Text
+                                                Dim GLabelString As String = BPStruct.Legend.GroupLabels(m).TxT.Text
+                                                Dim CombString As String = BPStruct.Legend.TextLabels(n).CombiningText
+                                                Dim TLabelString As String = BPStruct.Legend.TextLabels(n).TxT.Text
                                                 TextStruct.Text = TLabelString + CombString + GLabelString
                                             Case 2
-                                                Dim GLabelString As String = BPStruct.Legend.GLab(m).TxT.Text
+                                                Dim GLabelString As String = BPStruct.Legend.GroupLabels(m).TxT.Text
                                                 TextStruct.Text = GLabelString
                                             Case 3
-                                                Dim TLabelString As String = BPStruct.Legend.TLab(n).TxT.Text
+                                                Dim TLabelString As String = BPStruct.Legend.TextLabels(n).TxT.Text
                                                 TextStruct.Text = TLabelString
                                         End Select
 

@@ -452,20 +452,20 @@ Namespace Reporting
                                     ' template.
                                     Select Case plot.Legend.TextLabels(labelIndex).LabelOrder
                                        Case 0 'group order first
-                                          groupText = plot.Legend.GLab(groupIndex).TxT.Text
-                                          joinText = plot.Legend.TLab(labelIndex).CombiningText
-                                          labelText = plot.Legend.TLab(labelIndex).TxT.Text
+                                          groupText = plot.Legend.GroupLabels(groupIndex).TxT.Text
+                                          joinText = plot.Legend.TextLabels(labelIndex).CombiningText
+                                          labelText = plot.Legend.TextLabels(labelIndex).TxT.Text
                                           entryText.Text = groupText & joinText & labelText
                                        Case 1 'group order last
-                                          groupText = plot.Legend.GLab(groupIndex).TxT.Text
-                                          joinText = plot.Legend.TLab(labelIndex).CombiningText
-                                          labelText = plot.Legend.TLab(labelIndex).TxT.Text
+                                          groupText = plot.Legend.GroupLabels(groupIndex).TxT.Text
+                                          joinText = plot.Legend.TextLabels(labelIndex).CombiningText
+                                          labelText = plot.Legend.TextLabels(labelIndex).TxT.Text
                                           entryText.Text = labelText & joinText & groupText
                                        Case 2
-                                          groupText = plot.Legend.GLab(groupIndex).TxT.Text
+                                          groupText = plot.Legend.GroupLabels(groupIndex).TxT.Text
                                           entryText.Text = groupText
                                        Case 3
-                                          labelText = plot.Legend.TLab(labelIndex).TxT.Text
+                                          labelText = plot.Legend.TextLabels(labelIndex).TxT.Text
                                           entryText.Text = labelText
                                     End Select
                                     plot.Legend.EntryId += 1
@@ -713,20 +713,20 @@ Namespace Reporting
                                     entryText.VertAlign(entryText.LayType) = 0
                                     Select Case plot.Legend.TextLabels(labelIndex).LabelOrder
                                        Case 0
-                                          groupText = plot.Legend.GLab(groupIndex).TxT.Text
-                                          joinText = plot.Legend.TLab(labelIndex).CombiningText
-                                          labelText = plot.Legend.TLab(labelIndex).TxT.Text
+                                          groupText = plot.Legend.GroupLabels(groupIndex).TxT.Text
+                                          joinText = plot.Legend.TextLabels(labelIndex).CombiningText
+                                          labelText = plot.Legend.TextLabels(labelIndex).TxT.Text
                                           entryText.Text = groupText & joinText & labelText
                                        Case 1
-                                          groupText = plot.Legend.GLab(groupIndex).TxT.Text
-                                          joinText = plot.Legend.TLab(labelIndex).CombiningText
-                                          labelText = plot.Legend.TLab(labelIndex).TxT.Text
+                                          groupText = plot.Legend.GroupLabels(groupIndex).TxT.Text
+                                          joinText = plot.Legend.TextLabels(labelIndex).CombiningText
+                                          labelText = plot.Legend.TextLabels(labelIndex).TxT.Text
                                           entryText.Text = labelText & joinText & groupText
                                        Case 2
-                                          groupText = plot.Legend.GLab(groupIndex).TxT.Text
+                                          groupText = plot.Legend.GroupLabels(groupIndex).TxT.Text
                                           entryText.Text = groupText
                                        Case 3
-                                          labelText = plot.Legend.TLab(labelIndex).TxT.Text
+                                          labelText = plot.Legend.TextLabels(labelIndex).TxT.Text
                                           entryText.Text = labelText
                                     End Select
 

@@ -97,11 +97,11 @@ Partial Public NotInheritable Class HistogramFrm
                     .Checked = GlobalSettings.IsPrinting
                     .Text = GlobalSettings.LocalizedTextTwo
                 End With
-                ScatterPlot.SPL.MetaFileName = CurveFitting.GenerateUniqueName(StringTable.ReadString(47322))
+                ScatterPlot.ScatterParms.MetaFileName = CurveFitting.GenerateUniqueName(StringTable.ReadString(47322))
                 ' When InString equals this marker text, defaults are applied and written back
                 ' into it, so LoadFromText never receives the marker itself.
                 If ScatterPlot.InString = StringTable.ReadString(47331) Then
-                    _histogram.ApplyDefaults(PlotMode, ScatterPlot.SPL.PlotSubType)
+                    _histogram.ApplyDefaults(PlotMode, ScatterPlot.ScatterParms.PlotSubType)
                     ScatterPlot.InString = _histogram.ToHistogramText()
                 End If
                 _histogram.LoadFromText(ScatterPlot.InString)
@@ -115,9 +115,9 @@ Partial Public NotInheritable Class HistogramFrm
                     .Checked = False
                     .Text = GlobalSettings.LocalizedTextOne
                 End With
-                ScatterPlot.SPL.MetaFileName = CurveFitting.GenerateUniqueName(StringTable.ReadString(47352))
+                ScatterPlot.ScatterParms.MetaFileName = CurveFitting.GenerateUniqueName(StringTable.ReadString(47352))
                 If ScatterPlot.InString = StringTable.ReadString(47331) Then
-                    _histogram.ApplyDefaults(PlotMode, ScatterPlot.SPL.PlotSubType)
+                    _histogram.ApplyDefaults(PlotMode, ScatterPlot.ScatterParms.PlotSubType)
                     ScatterPlot.InString = _histogram.ToHistogramText()
                 End If
                 OrangeButton3.Visible = False
@@ -126,7 +126,7 @@ Partial Public NotInheritable Class HistogramFrm
 
             ' This case never reads InString; the histogram starts from defaults only.
             Case 0
-                _histogram.ApplyDefaults(PlotMode, ScatterPlot.SPL.PlotSubType)
+                _histogram.ApplyDefaults(PlotMode, ScatterPlot.ScatterParms.PlotSubType)
                 HistogramAxis.FillScatterData(_histogram.ExtentLimits, ScatterPlot)
                 OrangeButton3.Visible = True
                 PrimaryButton.Text = StringTable.ReadString(44165)

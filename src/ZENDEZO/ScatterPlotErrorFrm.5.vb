@@ -73,7 +73,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                 ' Subtype 31 has no Case of its own, so it first takes the uneven texts set just
                 ' above and then has a prefix joined to the front of each. Both assignments above
                 ' must stay before this check, or the prefix would have nothing to join to.
-                If ScatterPlotIn.SPL.PlotSubType = 31 Then
+                If ScatterPlotIn.ScatterParms.PlotSubType = 31 Then
                     _notesText = "ScatterPlot (Y) with Error Bars from X Variable" & _notesText
                     _titleText = "ScatterPlot (X) with Error Bars from X Variable" & _titleText
                 End If
