@@ -31,9 +31,9 @@ Module AxisScaling2
 				 0, 0, 0, 1, System.Drawing.Color.Black)
 		D.ClusterLineVars.LineAddEnds.SetDefaults(0)
 
-		D.ClusterFillRows.SetDefaults(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.Multiple, Color.Yellow, 90)
+		D.ClusterFillRows.Initialize(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.Multiple, Color.Yellow, 90)
 
-		D.ClusterFillVars.SetDefaults(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.Multiple, Color.Yellow, 90)
+		D.ClusterFillVars.Initialize(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.Multiple, Color.Yellow, 90)
 
 		D.NonClusterLineRows.Configure(Enums._ObjectNumType.One, Enums._LineDirection.Vertical, 1, Color.Black)
 		D.NonClusterLineAddEndsRows.SetDefaults(0)

@@ -481,14 +481,14 @@ Partial Module BarChartRenderer
                     ' yellow and yellow symbols. The first and fourth kinds fall to Case Else with
                     ' multiple sources and red symbols, the same as the multi-factor branch.
                     Case BarChartRenderer.PlotKind.Second, BarChartRenderer.PlotKind.Third 'these are not stacked
-                        B.FillGroups.Constructor(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, System.Drawing.Color.Yellow, 0)
+                        B.FillGroups.Initialize(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, System.Drawing.Color.Yellow, 0)
                         B.SymGroups.Reset(0, Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, 0, System.Drawing.Color.Yellow, 100.0#, 0, 140, 80)
                     Case Else
-                        B.FillGroups.Constructor(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.Multiple, System.Drawing.Color.Yellow, 0)
+                        B.FillGroups.Initialize(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.Multiple, System.Drawing.Color.Yellow, 0)
                         B.SymGroups.Reset(0, Enums._ObjectNumType.Group, Enums._ObjectFormatSource.Multiple, 0, System.Drawing.Color.Red, 100.0#, 0, 140, 80)
                 End Select
             Else
-                B.FillGroups.Constructor(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.Multiple, System.Drawing.Color.Yellow, 0)
+                B.FillGroups.Initialize(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.Multiple, System.Drawing.Color.Yellow, 0)
                 B.SymGroups.Reset(0, Enums._ObjectNumType.Group, Enums._ObjectFormatSource.Multiple, 0, System.Drawing.Color.Red, 100.0#, 0, 140, 80)
             End If
         End Sub

@@ -153,7 +153,7 @@ Partial Module BarChartRenderer
             K += 1 : BarS.ShowSymbol = CInt(NumberParser2.ParseNumericText(SubParameters(K)))
             K += 1 : BarS.Stack = CInt(NumberParser2.ParseNumericText(SubParameters(K)))
             K += 1 : BarS.Border.Parse(SubParameters(K))
-            K += 1 : BarS.FillGroups.DecodeAllParameters(SubParameters(K))
+            K += 1 : BarS.FillGroups.Parse(SubParameters(K))
             K += 1 : BarS.Line.Parse(SubParameters(K))
             K += 1 : BarS.SymGroups.Deserialize(SubParameters(K))
             ' Records with Version 0 end before these two fields, so both reverse-order settings
@@ -244,7 +244,7 @@ Partial Module BarChartRenderer
             Parms &= S & BarS.ShowSymbol.ToString
             Parms &= S & BarS.Stack.ToString
             Parms &= S & BarS.Border.Serialize
-            Parms &= S & BarS.FillGroups.EncodeAllParameters
+            Parms &= S & BarS.FillGroups.Serialize
             Parms &= S & BarS.Line.Serialize
             Parms &= S & BarS.SymGroups.Serialize
             ' These two fields are read back only when Version is 1 or higher, and this method

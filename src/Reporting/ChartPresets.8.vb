@@ -74,7 +74,7 @@ Partial Friend Module ChartPresets
                     .PlotLineShade.Active = _YesNo.No
                     ' The shade stays off but takes the line's colour, so switching it on later
                     ' matches its line.
-                    .PlotLineShade.Init(_ObjectNumType.One, _ObjectFormatSource.SingleBase, theColor, 80)
+                    .PlotLineShade.Initialize(_ObjectNumType.One, _ObjectFormatSource.SingleBase, theColor, 80)
                 End With
             Next
             '

@@ -1226,9 +1226,9 @@ Namespace Reporting
 
 				' Fill colors 
 				If pFormType = 1 Then
-					.FillGroups.Configure(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.Multiple, Color.Yellow, 0)
+					.FillGroups.Initialize(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.Multiple, Color.Yellow, 0)
 				Else
-					.FillGroups.Configure(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.Multiple, Color.Yellow, 0)
+					.FillGroups.Initialize(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.Multiple, Color.Yellow, 0)
 				End If
 
 				' symbol colors 

@@ -331,26 +331,26 @@ Partial Module CurveModels
                 plot.CLIndFill.Active = _YesNo.Yes
         End Select
 
-        plot.CLIndFill.Configure(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
+        plot.CLIndFill.Initialize(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
 
         plot.CLMeanFill.Active = _YesNo.No
-        plot.CLMeanFill.Configure(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
+        plot.CLMeanFill.Initialize(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
         plot.ConBandFill.Active = _YesNo.No
-        plot.ConBandFill.Configure(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
+        plot.ConBandFill.Initialize(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
         plot.ProbEllipseFill.Active = _YesNo.No
-        plot.ProbEllipseFill.Configure(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
+        plot.ProbEllipseFill.Initialize(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
         plot.RegFill.Active = _YesNo.No
-        plot.RegFill.Configure(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
+        plot.RegFill.Initialize(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
         plot.PolyFill.Active = _YesNo.No
-        plot.PolyFill.Configure(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
+        plot.PolyFill.Initialize(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
         plot.LoessFill.Active = _YesNo.No
-        plot.LoessFill.Configure(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
+        plot.LoessFill.Initialize(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
         plot.SplineFill.Active = _YesNo.No
-        plot.SplineFill.Configure(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
+        plot.SplineFill.Initialize(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
         plot.MedSmoothFill.Active = _YesNo.No
-        plot.MedSmoothFill.Configure(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
+        plot.MedSmoothFill.Initialize(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
         plot.ConnFill.Active = _YesNo.No
-        plot.ConnFill.Configure(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
+        plot.ConnFill.Initialize(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 80)
 
         plot.Loess.Active = 0
         plot.Loess.Line.Configure(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 1, 1, Color.Black)

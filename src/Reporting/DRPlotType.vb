@@ -448,10 +448,10 @@ Partial Module PlotTypes
 			End Select
 			' Each fill is configured whether it is active or not, so switching Active on later
 			' shows it with these styles.
-			CLIndFill.Configure(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
+			CLIndFill.Initialize(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
 
 			DemingRegFill.Active = CType(Enums._YesNo.No, Enums._YesNo)
-			DemingRegFill.Configure(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.Group, Color.Yellow, 80)
+			DemingRegFill.Initialize(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.Group, Color.Yellow, 80)
 
 			' This must match the DemingCLMeanLine condition above.
 			If inputPlotSubType = 33 Or inputPlotSubType = 32 Then
@@ -459,31 +459,31 @@ Partial Module PlotTypes
 			Else
 				DemingCLMeanFill.Active = CType(Enums._YesNo.Yes, Enums._YesNo)
 			End If
-			DemingCLMeanFill.Configure(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.Group, Color.Yellow, 80)
+			DemingCLMeanFill.Initialize(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.Group, Color.Yellow, 80)
 
 			CLMeanFill.Active = CType(Enums._YesNo.No, Enums._YesNo)
-			CLMeanFill.Configure(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
+			CLMeanFill.Initialize(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
 
 			ConBandFill.Active = CType(Enums._YesNo.No, Enums._YesNo)
-			ConBandFill.Configure(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
+			ConBandFill.Initialize(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
 
 			ProbEllipseFill.Active = CType(Enums._YesNo.No, Enums._YesNo)
-			ProbEllipseFill.Configure(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
+			ProbEllipseFill.Initialize(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
 
 			RegFill.Active = CType(Enums._YesNo.No, Enums._YesNo)
-			RegFill.Configure(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
+			RegFill.Initialize(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
 
 			PolyFill.Active = CType(Enums._YesNo.No, Enums._YesNo)
-			PolyFill.Configure(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
+			PolyFill.Initialize(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
 
 			LoessFill.Active = CType(Enums._YesNo.No, Enums._YesNo)
-			LoessFill.Configure(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
+			LoessFill.Initialize(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
 
 			SplineFill.Active = CType(Enums._YesNo.No, Enums._YesNo)
-			SplineFill.Configure(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
+			SplineFill.Initialize(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
 
 			MedSmoothFill.Active = CType(Enums._YesNo.No, Enums._YesNo)
-			MedSmoothFill.Configure(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
+			MedSmoothFill.Initialize(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
 
 			' The connecting-line fill starts on only for subtype 22.
 			Select Case inputPlotSubType
@@ -493,7 +493,7 @@ Partial Module PlotTypes
 					ConnFill.Active = Enums._YesNo.No
 			End Select
 
-			ConnFill.Configure(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
+			ConnFill.Initialize(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
 
 			Loess.Active = 0
 			Loess.Line.Configure(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, 2, 0, 0, 1, 1, Color.Black)

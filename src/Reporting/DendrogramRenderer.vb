@@ -2201,7 +2201,7 @@ Friend Module DendrogramRenderer
         DendroParms.ClusterLine.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Multiple, 1, 0, 0, 0, 1, Color.Blue)
         DendroParms.ClusterLine.LineAddEnds.SetActive(0)
 
-        DendroParms.ClusterFill.Configure(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 90)
+        DendroParms.ClusterFill.Initialize(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 90)
 
         DendroParms.NonClusterLine.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
         DendroParms.NonClusterLineAddEnds.SetActive(0)

@@ -115,7 +115,7 @@ Partial Module ForestPlotRenderer
                 K += 1 : BarS.ShowSymbol = CInt(NumberParser2.ParseNumericText(AR(K)))
                 K += 1 : BarS.Stack = CInt(NumberParser2.ParseNumericText(AR(K)))
                 K += 1 : BarS.Border.AddFromClient(AR(K))
-                K += 1 : BarS.FillGroups.AddFromClient(AR(K))
+                K += 1 : BarS.FillGroups.Parse(AR(K))
                 K += 1 : BarS.Line.AddFromClient(AR(K))
                 K += 1 : BarS.SymGroups.AddFromClient(AR(K))
 
@@ -205,7 +205,7 @@ Partial Module ForestPlotRenderer
             Serialize &= Sep & BarS.ShowSymbol.ToString
             Serialize &= Sep & BarS.Stack.ToString
             Serialize &= Sep & BarS.Border.GetToClient
-            Serialize &= Sep & BarS.FillGroups.GetToClient
+            Serialize &= Sep & BarS.FillGroups.Serialize
             Serialize &= Sep & BarS.Line.GetToClient
             Serialize &= Sep & BarS.SymGroups.GetToClient
 

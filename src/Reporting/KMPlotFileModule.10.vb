@@ -127,13 +127,13 @@ Partial Friend Module KMPlotFileModule
                         .PlotLine.Parse(Cols(Col))
                         Col += 1 'IcolsPlotLineShades(R)
 
-                        .PlotLineShade.Deserialize(Cols(Col))
+                        .PlotLineShade.Parse(Cols(Col))
                         Col += 1 'IconfLevelLine(R)
 
                         .CLLine.Parse(Cols(Col))
                         Col += 1 'IconfLevelShade(R)
 
-                        .CLShade.Deserialize(Cols(Col))
+                        .CLShade.Parse(Cols(Col))
                     End With
                 Next
                 Col += 1 'IcolsCensorTick

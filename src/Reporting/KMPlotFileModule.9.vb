@@ -27,28 +27,28 @@ Partial Module KMPlotFileModule
 					.PlotLine.LineAddEnds.SetActive(0)
 
 					.PlotLineShade.Active = _YesNo.No
-					.PlotLineShade.Defaults(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Red, 80)
+					.PlotLineShade.Initialize(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Red, 80)
 
 					.CLLine.Active = 0
 					.CLLine.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 2, 1, Color.Red)
 					.CLLine.LineAddEnds.SetActive(0)
 
 					.CLShade.Active = _YesNo.No
-					.CLShade.Defaults(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Red, 80)
+					.CLShade.Initialize(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Red, 80)
 				Else
 					.PlotLine.Active = 1
 					.PlotLine.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, 2, 0, 0, 1, 1, Color.Blue)
 					.PlotLine.LineAddEnds.SetActive(0)
 
 					.PlotLineShade.Active = _YesNo.No
-					.PlotLineShade.Defaults(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, Color.Blue, 80)
+					.PlotLineShade.Initialize(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, Color.Blue, 80)
 
 					.CLLine.Active = 0
 					.CLLine.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, 2, 0, 0, 2, 1, Color.Blue)
 					.CLLine.LineAddEnds.SetActive(0)
 
 					.CLShade.Active = _YesNo.No
-					.CLShade.Defaults(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, Color.Blue, 80)
+					.CLShade.Initialize(_ObjectNumType.Group, _ObjectFormatSource.SingleBase, Color.Blue, 80)
 				End If
 			End With
 			With PlotLines(2)
@@ -63,14 +63,14 @@ Partial Module KMPlotFileModule
 				.PlotLine.LineAddEnds.SetActive(0)
 
 				.PlotLineShade.Active = _YesNo.No
-				.PlotLineShade.Defaults(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Red, 80)
+				.PlotLineShade.Initialize(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Red, 80)
 
 				.CLLine.Active = 0
 				.CLLine.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Group, 2, 0, 0, 2, 1, Color.Red)
 				.CLLine.LineAddEnds.SetActive(0)
 
 				.CLShade.Active = _YesNo.No
-				.CLShade.Defaults(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Red, 80)
+				.CLShade.Initialize(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Red, 80)
 			End With
 
 			With YRefValsLine

@@ -264,7 +264,7 @@ Partial Module LegendRenderer
             Box.Side(0).BoxFill.Assign(255, 134)
             Box.Side(1).BoxFill.Assign(255, 134)
             ErrBar.Fill.Assign(255, 162)
-            HP.Histo.FillG.Assign(255, 106)
+            HP.Histo.FillG.ApplyColors(255, 106)
             PTile.Assign(255, 144)
             DotPlot.SetTransparency(255, 78) ' Transparent to show mirror dot plot.
             ' Stack default applied after the transparency call above.

@@ -131,33 +131,33 @@ Partial Public NotInheritable Class ContourPlotFrm
                 Case GridCheckBox.Name
                     ' The background frame, background fill and interior fill each enable one
                     ' control and affect nothing else on the form.
-                    Reporting.PlotRenderer3.BindCheckState(GridCheckBox, RunSplitButton, ContourPlot.PlotData.ShowBackgroundFrame)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(GridCheckBox, RunSplitButton, ContourPlot.PlotData.ShowBackgroundFrame)
                 Case LabelsCheckBox.Name
-                    Reporting.PlotRenderer3.BindCheckState(LabelsCheckBox, FooterPanel, ContourPlot.PlotData.ShowBackgroundFill)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(LabelsCheckBox, FooterPanel, ContourPlot.PlotData.ShowBackgroundFill)
                 Case SmoothCheckBox.Name
-                    Reporting.PlotRenderer3.BindCheckState(SmoothCheckBox, LegendPanel, ContourPlot.PlotData.ShowInteriorFill)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(SmoothCheckBox, LegendPanel, ContourPlot.PlotData.ShowInteriorFill)
 
                 Case CheckBox17.Name
                     ' The four axis-label boxes map to Axis(0) through Axis(3) in the order
                     ' CheckBox17, CheckBox16, CheckBoxEight, CheckBox15. The axis-line, reference
                     ' and tick groups below each follow the same 0 to 3 order.
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox17, Panel01, ContourPlot.Axis(0).Label.Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox17, Panel01, ContourPlot.Axis(0).Label.Active)
                 Case CheckBox16.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox16, PanelSix2, ContourPlot.Axis(1).Label.Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox16, PanelSix2, ContourPlot.Axis(1).Label.Active)
                 Case CheckBoxEight.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBoxEight, PanelThree, ContourPlot.Axis(2).Label.Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBoxEight, PanelThree, ContourPlot.Axis(2).Label.Active)
                 Case CheckBox15.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox15, PanelFive2, ContourPlot.Axis(3).Label.Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox15, PanelFive2, ContourPlot.Axis(3).Label.Active)
                 Case CheckBox19.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox19, Panel02, ContourPlot.Axis(0).Line.Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox19, Panel02, ContourPlot.Axis(0).Line.Active)
                 Case CheckBox18.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox18, PanelSeven, ContourPlot.Axis(1).Line.Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox18, PanelSeven, ContourPlot.Axis(1).Line.Active)
                 Case CheckBox27.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox27, Panel132, ContourPlot.Axis(2).Line.Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox27, Panel132, ContourPlot.Axis(2).Line.Active)
                 Case CheckBox26.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox26, Panel12, ContourPlot.Axis(3).Line.Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox26, Panel12, ContourPlot.Axis(3).Line.Active)
                 Case CheckBox25.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox25, PanelOne, ContourPlot.Axis(0).Ref.Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox25, PanelOne, ContourPlot.Axis(0).Ref.Active)
                     ' The reference-line label follows the reference line's on/off state. It is
                     ' copied after BindCheckState so it picks up the new value, and hiding the
                     ' line also hides its label.
@@ -167,71 +167,71 @@ Partial Public NotInheritable Class ContourPlotFrm
                     ' other options adjust just their own dependent control.
                     UpdateControlStates()
                 Case CheckBox24.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox24, PanelEight, ContourPlot.Axis(1).Ref.Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox24, PanelEight, ContourPlot.Axis(1).Ref.Active)
                     ContourPlot.Axis(1).Ref.Label.Active = ContourPlot.Axis(1).Ref.Active
                     UpdateControlStates()
                 Case CheckBoxThree.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBoxThree, PanelNine, ContourPlot.Axis(2).Ref.Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBoxThree, PanelNine, ContourPlot.Axis(2).Ref.Active)
                     ContourPlot.Axis(2).Ref.Label.Active = ContourPlot.Axis(2).Ref.Active
                     UpdateControlStates()
                 Case CheckBoxTwo2.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBoxTwo2, PanelTwo, ContourPlot.Axis(3).Ref.Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBoxTwo2, PanelTwo, ContourPlot.Axis(3).Ref.Active)
                     ContourPlot.Axis(3).Ref.Label.Active = ContourPlot.Axis(3).Ref.Active
                     UpdateControlStates()
                 Case CheckBox21.Name
                     ' Major and minor tick options enable a button rather than a panel, then
                     ' refresh dependent control states like the reference options do.
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox21, Button10, ContourPlot.Axis(0).TickMajor.Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox21, Button10, ContourPlot.Axis(0).TickMajor.Active)
                     UpdateControlStates()
                 Case CheckBox20.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox20, ButtonNineteen, ContourPlot.Axis(1).TickMajor.Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox20, ButtonNineteen, ContourPlot.Axis(1).TickMajor.Active)
                     UpdateControlStates()
                 Case CheckBoxFive.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBoxFive, Button09, ContourPlot.Axis(2).TickMajor.Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBoxFive, Button09, ContourPlot.Axis(2).TickMajor.Active)
                     UpdateControlStates()
                 Case CheckBoxFour2.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBoxFour2, Button32, ContourPlot.Axis(3).TickMajor.Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBoxFour2, Button32, ContourPlot.Axis(3).TickMajor.Active)
                     UpdateControlStates()
                 Case CheckBox23.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox23, Button11, ContourPlot.Axis(0).TickMinor.Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox23, Button11, ContourPlot.Axis(0).TickMinor.Active)
                     UpdateControlStates()
                 Case CheckBox22.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox22, ButtonEighteen, ContourPlot.Axis(1).TickMinor.Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox22, ButtonEighteen, ContourPlot.Axis(1).TickMinor.Active)
                     UpdateControlStates()
                 Case CheckBoxSeven.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBoxSeven, Button08, ContourPlot.Axis(2).TickMinor.Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBoxSeven, Button08, ContourPlot.Axis(2).TickMinor.Active)
                     UpdateControlStates()
                 Case CheckBoxSix.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBoxSix, Button23, ContourPlot.Axis(3).TickMinor.Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBoxSix, Button23, ContourPlot.Axis(3).TickMinor.Active)
                     UpdateControlStates()
                 Case CheckBox06.Name
                     ' In this group the axis indices run 3, 3, 0, 0: CheckBox06 and CheckBox07
                     ' drive Axis(3), and CheckBox10 and CheckBox12 drive Axis(0).
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox06, SplitButtonTen, ContourPlot.Axis(3).GridMajor.Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox06, SplitButtonTen, ContourPlot.Axis(3).GridMajor.Active)
                     UpdateControlStates()
                 Case CheckBox07.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox07, SplitButtonNine, ContourPlot.Axis(3).GridMinor.Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox07, SplitButtonNine, ContourPlot.Axis(3).GridMinor.Active)
                     UpdateControlStates()
                 Case CheckBox10.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox10, SplitButtonSix, ContourPlot.Axis(0).GridMajor.Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox10, SplitButtonSix, ContourPlot.Axis(0).GridMajor.Active)
                     UpdateControlStates()
                 Case CheckBox12.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox12, SplitButtonFive, ContourPlot.Axis(0).GridMinor.Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox12, SplitButtonFive, ContourPlot.Axis(0).GridMinor.Active)
                     UpdateControlStates()
                 Case CheckBox11.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox11, PanelNc01, ContourPlot.GridLine1(1).Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox11, PanelNc01, ContourPlot.GridLine1(1).Active)
                     ' The extra-line list is rebuilt from all four grid lines whichever one
                     ' changed. This must follow BindCheckState so the new Active value is
                     ' included. The same call repeats in each of the four grid-line cases.
                     Reporting.PlotFormFactory.UpdateExtraLines(ContourPlot.NumExtraLines, ContourPlot.ExtraLines, ContourPlot.ExtraLineAddEnds, ContourPlot.GridLine1(0), ContourPlot.GridLine2(0), ContourPlot.GridLine1(1), ContourPlot.GridLine2(1))
                 Case CheckBox09.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox09, Panel16, ContourPlot.GridLine2(1).Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox09, Panel16, ContourPlot.GridLine2(1).Active)
                     Reporting.PlotFormFactory.UpdateExtraLines(ContourPlot.NumExtraLines, ContourPlot.ExtraLines, ContourPlot.ExtraLineAddEnds, ContourPlot.GridLine1(0), ContourPlot.GridLine2(0), ContourPlot.GridLine1(1), ContourPlot.GridLine2(1))
                 Case CheckBox08.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox08, Panel15, ContourPlot.GridLine1(0).Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox08, Panel15, ContourPlot.GridLine1(0).Active)
                     Reporting.PlotFormFactory.UpdateExtraLines(ContourPlot.NumExtraLines, ContourPlot.ExtraLines, ContourPlot.ExtraLineAddEnds, ContourPlot.GridLine1(0), ContourPlot.GridLine2(0), ContourPlot.GridLine1(1), ContourPlot.GridLine2(1))
                 Case CheckBox13.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox13, PanelNc02, ContourPlot.GridLine2(0).Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox13, PanelNc02, ContourPlot.GridLine2(0).Active)
                     Reporting.PlotFormFactory.UpdateExtraLines(ContourPlot.NumExtraLines, ContourPlot.ExtraLines, ContourPlot.ExtraLineAddEnds, ContourPlot.GridLine1(0), ContourPlot.GridLine2(0), ContourPlot.GridLine1(1), ContourPlot.GridLine2(1))
 
                 Case CheckBox01.Name
@@ -240,13 +240,13 @@ Partial Public NotInheritable Class ContourPlotFrm
                     ' integer-only options.
                     Reporting.PlotRenderer3.BindCheckState(CheckBox01, ContourPlot.Legend.Active)
                 Case LegendCheckBox04.Name
-                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox04, LegendPanel01, ContourPlot.Legend.Label.Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(LegendCheckBox04, LegendPanel01, ContourPlot.Legend.Label.Active)
                 Case LegendCheckBox03.Name
-                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox03, LegendPanel02, ContourPlot.Legend.Label2.Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(LegendCheckBox03, LegendPanel02, ContourPlot.Legend.Label2.Active)
                 Case CheckBoxNc01.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBoxNc01, SplitButton012, ContourPlot.Legend.ShowFrame)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBoxNc01, SplitButton012, ContourPlot.Legend.ShowFrame)
                 Case CheckBoxNc02.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBoxNc02, PanelNc12, ContourPlot.Legend.ShowFill)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBoxNc02, PanelNc12, ContourPlot.Legend.ShowFill)
                 Case LegendCheckBox02.Name
                     ' The order arrays are indexed from 1, hence SelectedIndex + 1. For example,
                     ' the third row of CheckedList03 (SelectedIndex 2) edits GLab(GroupOrder(3)).
@@ -268,94 +268,94 @@ Partial Public NotInheritable Class ContourPlotFrm
                     ' Recomputed in each case rather than shared, because only one Case runs per
                     ' event and each reads the list selection current at that moment.
                     Dim iCurr As Integer = ContourPlot.Legend.GroupOrder(CheckedList03.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox05, SpinBox03, ContourPlot.Legend.GroupLabels(iCurr).ShowVertSpace)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(LegendCheckBox05, SpinBox03, ContourPlot.Legend.GroupLabels(iCurr).ShowVertSpace)
                 Case LegendCheckBox06.Name
                     Dim jCurr As Integer = _vLabOrder(CheckedList02.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox06, SpinBox04, ContourPlot.Legend.ValueLabels2(jCurr).ShowVertSpace)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(LegendCheckBox06, SpinBox04, ContourPlot.Legend.ValueLabels2(jCurr).ShowVertSpace)
                 Case LegendCheckBox07.Name
                     Dim kCurr As Integer = _sLabOrder(CheckedList01.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox07, SpinBox05, ContourPlot.Legend.SymbolLabels(kCurr).ShowVertSpace)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(LegendCheckBox07, SpinBox05, ContourPlot.Legend.SymbolLabels(kCurr).ShowVertSpace)
                 Case LegendCheckBox08.Name
                     Dim iCurr As Integer = ContourPlot.Legend.GroupOrder(CheckedList03.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox08, Panel04, ContourPlot.Legend.GroupLabels(iCurr).CustomTitle)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(LegendCheckBox08, Panel04, ContourPlot.Legend.GroupLabels(iCurr).CustomTitle)
                 Case LegendCheckBox09.Name
                     Dim jCurr As Integer = _vLabOrder(CheckedList02.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox09, Panel05, ContourPlot.Legend.ValueLabels2(jCurr).CustomTitle)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(LegendCheckBox09, Panel05, ContourPlot.Legend.ValueLabels2(jCurr).CustomTitle)
                 Case LegendCheckBox10.Name
                     Dim kCurr As Integer = _sLabOrder(CheckedList01.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox10, Panel06, ContourPlot.Legend.SymbolLabels(kCurr).CustomTitle)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(LegendCheckBox10, Panel06, ContourPlot.Legend.SymbolLabels(kCurr).CustomTitle)
                 Case CheckBox6.Name
                     ' The three-argument form ties two dependent controls to one checkbox, here
                     ' Panel72 and Panel03 for the legend group display.
                     Reporting.PlotRenderer3.BindCheckState(CheckBox6, Panel72, Panel03, ContourPlot.Legend.ShowGroups)
                 Case ContourCheckBox02.Name
                     Dim iCurr As Integer = ContourPlot.Legend.GroupOrder(CheckedList03.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(ContourCheckBox02, Button13, ContourPlot.Legend.GroupLabels(iCurr).CustomFont)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(ContourCheckBox02, Button13, ContourPlot.Legend.GroupLabels(iCurr).CustomFont)
                 Case ContourCheckBox01.Name
                     Dim iCurr As Integer = ContourPlot.Legend.GroupOrder(CheckedList03.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(ContourCheckBox01, ContourTextBox01, ContourPlot.Legend.GroupLabels(iCurr).CustomLabel)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(ContourCheckBox01, ContourTextBox01, ContourPlot.Legend.GroupLabels(iCurr).CustomLabel)
                 Case ContourCheckBox03.Name
                     Dim iCurr As Integer = ContourPlot.Legend.GroupOrder(CheckedList03.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(ContourCheckBox03, ContourButton02, ContourPlot.Legend.GroupLabels(iCurr).CustomLayout)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(ContourCheckBox03, ContourButton02, ContourPlot.Legend.GroupLabels(iCurr).CustomLayout)
                 Case CheckBoxOne.Name
                     Dim iCurr As Integer = ContourPlot.Legend.GroupOrder(CheckedList03.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(CheckBoxOne, SpinBoxTwo, ContourPlot.Legend.GroupLabels(iCurr).CustomWidth)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBoxOne, SpinBoxTwo, ContourPlot.Legend.GroupLabels(iCurr).CustomWidth)
                 Case CheckBoxTwo.Name
                     Dim iCurr As Integer = ContourPlot.Legend.GroupOrder(CheckedList03.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(CheckBoxTwo, SpinBoxThree, ContourPlot.Legend.GroupLabels(iCurr).CustomLength)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBoxTwo, SpinBoxThree, ContourPlot.Legend.GroupLabels(iCurr).CustomLength)
                 Case CheckBoxThree2.Name
                     ' Only title label 0 is bound here. PanelSix and PanelFour2 both follow it.
                     Reporting.PlotRenderer3.BindCheckState(CheckBoxThree2, PanelSix, PanelFour2, ContourPlot.Legend.TextLabels(0).Show)
                 Case ContourCheckBox07.Name
                     Dim jCurr As Integer = _vLabOrder(CheckedList02.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(ContourCheckBox07, ContourButton09, ContourPlot.Legend.ValueLabels2(jCurr).CustomFont)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(ContourCheckBox07, ContourButton09, ContourPlot.Legend.ValueLabels2(jCurr).CustomFont)
                 Case ContourCheckBox06.Name
                     Dim jCurr As Integer = _vLabOrder(CheckedList02.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(ContourCheckBox06, ContourButton08, ContourPlot.Legend.ValueLabels2(jCurr).CustomLayout)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(ContourCheckBox06, ContourButton08, ContourPlot.Legend.ValueLabels2(jCurr).CustomLayout)
                 Case ContourCheckBox05.Name
                     Dim jCurr As Integer = _vLabOrder(CheckedList02.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(ContourCheckBox05, ContourSpinBox03, ContourPlot.Legend.ValueLabels2(jCurr).CustomWidth)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(ContourCheckBox05, ContourSpinBox03, ContourPlot.Legend.ValueLabels2(jCurr).CustomWidth)
                 Case ContourCheckBox04.Name
                     Dim jCurr As Integer = _vLabOrder(CheckedList02.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(ContourCheckBox04, ContourSpinBox02, ContourPlot.Legend.ValueLabels2(jCurr).CustomLength)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(ContourCheckBox04, ContourSpinBox02, ContourPlot.Legend.ValueLabels2(jCurr).CustomLength)
                 Case LegendCheckBox22.Name
                     Dim kCurr As Integer = _sLabOrder(CheckedList01.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox22, Button24, ContourPlot.Legend.SymbolLabels(kCurr).CustomFont)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(LegendCheckBox22, Button24, ContourPlot.Legend.SymbolLabels(kCurr).CustomFont)
                 Case LegendCheckBox12.Name
                     Dim kCurr As Integer = _sLabOrder(CheckedList01.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox12, Button12, ContourPlot.Legend.SymbolLabels(kCurr).CustomLayout)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(LegendCheckBox12, Button12, ContourPlot.Legend.SymbolLabels(kCurr).CustomLayout)
                 Case LegendCheckBox01.Name
                     Dim kCurr As Integer = _sLabOrder(CheckedList01.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox01, Panel82, ContourPlot.Legend.SymbolLabels(kCurr).CustomSize)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(LegendCheckBox01, Panel82, ContourPlot.Legend.SymbolLabels(kCurr).CustomSize)
 
                 Case CheckBox02.Name
                     ' The title checkboxes are not in index order. Title1 and Title2 of index 2
                     ' come first, then 3, 0 and 1, each paired with its own panel.
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox02, Panel9, ContourPlot.Labs.Title1(2).Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox02, Panel9, ContourPlot.Labs.Title1(2).Active)
                 Case CheckBox03.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox03, Panel8, ContourPlot.Labs.Title2(2).Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox03, Panel8, ContourPlot.Labs.Title2(2).Active)
                 Case CheckBox05.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox05, Panel74, ContourPlot.Labs.Title1(3).Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox05, Panel74, ContourPlot.Labs.Title1(3).Active)
                 Case CheckBox04.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox04, Panel62, ContourPlot.Labs.Title2(3).Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox04, Panel62, ContourPlot.Labs.Title2(3).Active)
                 Case CheckBox3.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox3, Panel5, ContourPlot.Labs.Title1(0).Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox3, Panel5, ContourPlot.Labs.Title1(0).Active)
                 Case CheckBox42.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox42, Panel4, ContourPlot.Labs.Title2(0).Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox42, Panel4, ContourPlot.Labs.Title2(0).Active)
                 Case CheckBox1.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox1, Panel11, ContourPlot.Labs.Title1(1).Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox1, Panel11, ContourPlot.Labs.Title1(1).Active)
                 Case CheckBox2.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox2, Panel10, ContourPlot.Labs.Title2(1).Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox2, Panel10, ContourPlot.Labs.Title2(1).Active)
 
                 Case CheckBox50.Name
                     ' The contour-line switch enables Button41 and the value-label switch enables
                     ' Panel42. The two are bound independently, so value labels can stay on with
                     ' lines off.
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox50, Button41, ContourPlot.ContourLines.Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox50, Button41, ContourPlot.ContourLines.Active)
                 Case CheckBox51.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox51, Panel42, ContourPlot.ContourValLabs.Active)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox51, Panel42, ContourPlot.ContourValLabs.Active)
                 Case CheckBox14.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox14, SplitButton, ContourPlot.ShowDataSymbol)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox14, SplitButton, ContourPlot.ShowDataSymbol)
                 Case CheckBoxA.Name
                     ' Raised on every toggle, checked or unchecked. This handler only sets the
                     ' flag and recalculates no limits itself. The flag is set before the binding,
@@ -372,15 +372,15 @@ Partial Public NotInheritable Class ContourPlotFrm
                     ' The gradient fill and gradient legend options each enable their own panel.
                     ' Frame, title and labels of the gradient legend are separate switches under
                     ' ContourPlot.GL.
-                    Reporting.PlotRenderer3.BindCheckState(CheckBoxNCSlot08, PanelNCSlot10, ContourPlot.ShowGradientFill)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBoxNCSlot08, PanelNCSlot10, ContourPlot.ShowGradientFill)
                 Case CheckBoxNCSlot22.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBoxNCSlot22, PanelNCSlot74, ContourPlot.GradientLegend.ShowGradientLegend)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBoxNCSlot22, PanelNCSlot74, ContourPlot.GradientLegend.ShowGradientLegend)
                 Case CheckBoxNCSlot28.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBoxNCSlot28, SplitButtonSlot24, ContourPlot.GradientLegend.ShowFrame)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBoxNCSlot28, SplitButtonSlot24, ContourPlot.GradientLegend.ShowFrame)
                 Case CheckBoxNCSlot80.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBoxNCSlot80, PanelNCSlot82, ContourPlot.GradientLegend.ShowTitle)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBoxNCSlot80, PanelNCSlot82, ContourPlot.GradientLegend.ShowTitle)
                 Case CheckBoxNCSlot32.Name
-                    Reporting.PlotRenderer3.BindCheckState(CheckBoxNCSlot32, PanelNCSlot92, ContourPlot.GradientLegend.ShowLabels)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBoxNCSlot32, PanelNCSlot92, ContourPlot.GradientLegend.ShowLabels)
 
             End Select
 
