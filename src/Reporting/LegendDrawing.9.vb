@@ -203,9 +203,9 @@ Partial Module LegendDrawing
             PlotData.ShowBackgroundFrame = 0
             PlotData.ShowInteriorFill = 1
 
-            Box.Side(0).BoxFill.Init(Enums._ObjectNumType.Group,
+            Box.Side(0).BoxFill.Initialize(Enums._ObjectNumType.Group,
                                      gFormatSource, Color.Yellow, 0)
-            Box.Side(1).BoxFill.Init(Enums._ObjectNumType.Group,
+            Box.Side(1).BoxFill.Initialize(Enums._ObjectNumType.Group,
                                      gFormatSource, Color.LimeGreen, 0)
 
             Call AxisHelper.InitLineStyle(Enums._LineDirection.Diagonal,
