@@ -65,7 +65,7 @@ Namespace Reporting
 							' Records without a worksheet row (Row of 0 or less) are skipped.
 							If _rowIndex > 0 Then
 								For PlotWidth = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
-									If GlobalSettings.CurrentProcDataStorage.IsEnabled(PlotWidth) Then
+									If GlobalSettings.CurrentProcDataStorage.ItemIsActive(PlotWidth) Then
 										Select Case PlotWidth
 											Case 1
 												ProcDataHelpers.StoreDouble(.Xb, _rowIndex, PlotWidth, 0)

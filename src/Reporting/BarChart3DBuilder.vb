@@ -766,7 +766,7 @@ Module BarChart3DBuilder
                 .MinorType = 0 : .MinorCountIn = 1 : .MinorList = "" : .ExtendMinorTicks = 1 : .MinHold = "" : .MaxHold = "" : .MaxLineStr = "" : .MaxRefPtStr = ""
                 .MinLineStr = "" : .MinRefPtStr = "" : .Label.InitPlainText9(1, "")
                 .Label.SetJustifiedLayout(ChartBuilder.LabelTarget.Rank5, ChartBuilder.Switch.Active, _Justification.Right, _Justification.Center)
-                .Format.Reset(0) : .Characters = 8
+                .Format.SetDefaults(0) : .Characters = 8
                 .NumRefs = 0 : ReDim .RefValue(.NumRefs) : ReDim .RefLab(.NumRefs)
                 .RefValue(0) = 0 : .RefLab(0) = "" : End With
             ' The secondary Y axis copies the primary tick settings but starts with ticks and
@@ -777,7 +777,7 @@ Module BarChart3DBuilder
                 .MinorType = 1 : .MinorCountIn = 1 : .MinorList = "" : .ExtendMinorTicks = 1 : .MinHold = "" : .MaxHold = "" : .MaxLineStr = "" : .MaxRefPtStr = ""
                 .MinLineStr = "" : .MinRefPtStr = "" : .Label.InitPlainText9(1, "")
                 .Label.SetJustifiedLayout(ChartBuilder.LabelTarget.Rank4, ChartBuilder.Switch.Active, _Justification.Right, _Justification.Center)
-                .Format.Reset(0) : .Characters = 8
+                .Format.SetDefaults(0) : .Characters = 8
                 .NumRefs = 0 : ReDim .RefValue(.NumRefs) : ReDim .RefLab(.NumRefs)
                 .RefValue(0) = 0 : .RefLab(0) = "" : End With
             Axis(3).Ref = CType(Axis(2).Ref.Clone, LegendStructures.RefStructure)
@@ -794,7 +794,7 @@ Module BarChart3DBuilder
                 .MinorList = "" : .ExtendMinorTicks = 1 : .MinHold = "" : .MaxHold = "" : .MaxLineStr = "" : .MaxRefPtStr = "" : .MinLineStr = "" : .MinRefPtStr = ""
                 .Label.InitPlainText9(1, "")
                 .Label.SetJustifiedLayout(ChartBuilder.LabelTarget.Rank6, ChartBuilder.Switch.Active, _Justification.Right, _Justification.Center)
-                .Format.Reset(0) : .Characters = 8
+                .Format.SetDefaults(0) : .Characters = 8
                 .NumRefs = 0 : ReDim .RefValue(.NumRefs) : ReDim .RefLab(.NumRefs)
                 .RefValue(0) = 0 : .RefLab(0) = ""
             End With

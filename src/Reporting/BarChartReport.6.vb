@@ -77,10 +77,10 @@ Namespace Reporting
                     ChartHelpers.PollForCancel()
                     StyleMapper.AppendLine(_panel.RichTextBox_Notes, StringTable.ReadString(570508) & CStr(_tickCount))
                 End If
-                If GlobalSettings.CurrentProcDataStorage.IsEnabled(1) Then
+                If GlobalSettings.CurrentProcDataStorage.ItemIsActive(1) Then
                     ProcDataHelpers.StoreDouble(_subgroups(_tickCount).xbar, _subgroups(_tickCount).Row, 1, 0)
                 End If
-                If GlobalSettings.CurrentProcDataStorage.IsEnabled(2) Then
+                If GlobalSettings.CurrentProcDataStorage.ItemIsActive(2) Then
                     ' Slot 2 holds the range when RangeChart is 0 and the standard deviation
                     ' otherwise, matching the titles set in SetChartHeaders.
                     If _parameters.RangeChart = 0 Then

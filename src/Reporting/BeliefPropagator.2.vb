@@ -20,13 +20,13 @@ Partial Friend NotInheritable Class BeliefPropagator
         ReDim Values(GroupCount)
         For RowIndex = 1 To NumRows
             If Math.Abs(PlotRecords(RowIndex).Status) <> 1 Then
-                If GlobalSettings.CurrentProcDataStorage.IsEnabled(1) Then ProcDataHelpers.StoreValue(_tableCells(1, PlotRecords(RowIndex).ColumnNo), PlotRecords(RowIndex).LabelText, 1, 0)
-                If GlobalSettings.CurrentProcDataStorage.IsEnabled(2) Or GlobalSettings.CurrentProcDataStorage.IsEnabled(3) Or GlobalSettings.CurrentProcDataStorage.IsEnabled(4) Or GlobalSettings.CurrentProcDataStorage.IsEnabled(5) Then
+                If GlobalSettings.CurrentProcDataStorage.ItemIsActive(1) Then ProcDataHelpers.StoreValue(_tableCells(1, PlotRecords(RowIndex).ColumnNo), PlotRecords(RowIndex).LabelText, 1, 0)
+                If GlobalSettings.CurrentProcDataStorage.ItemIsActive(2) Or GlobalSettings.CurrentProcDataStorage.ItemIsActive(3) Or GlobalSettings.CurrentProcDataStorage.ItemIsActive(4) Or GlobalSettings.CurrentProcDataStorage.ItemIsActive(5) Then
                     ' ComputeSummaryValues reads StatusObjects, so the row is loaded once here,
                     ' before any of groups 2 to 5 is computed.
                     ProcDataHelpers.LoadRowValuesOrBlank(PlotRecords(RowIndex).LabelText, Mode, ValueRecords, StatusObjects, Status)
 
-                    If GlobalSettings.CurrentProcDataStorage.IsEnabled(2) Then
+                    If GlobalSettings.CurrentProcDataStorage.ItemIsActive(2) Then
                         TypeCode = 15
                         ' _activeSection bounds the loop in ComputeSummaryValues, so it is set
                         ' before each call. The last column group uses _minDim sections instead.
@@ -41,7 +41,7 @@ Partial Friend NotInheritable Class BeliefPropagator
                         Next
                     End If
 
-                    If GlobalSettings.CurrentProcDataStorage.IsEnabled(3) Then
+                    If GlobalSettings.CurrentProcDataStorage.ItemIsActive(3) Then
                         _mode = 0
                         Run()
                         For _currentPage = 1 To GroupCount
@@ -50,7 +50,7 @@ Partial Friend NotInheritable Class BeliefPropagator
                         Next
                     End If
 
-                    If GlobalSettings.CurrentProcDataStorage.IsEnabled(4) Then
+                    If GlobalSettings.CurrentProcDataStorage.ItemIsActive(4) Then
                         TypeCode = 16
                         _activeSection = GroupCount
 
@@ -61,7 +61,7 @@ Partial Friend NotInheritable Class BeliefPropagator
                         Next
                     End If
 
-                    If GlobalSettings.CurrentProcDataStorage.IsEnabled(5) Then
+                    If GlobalSettings.CurrentProcDataStorage.ItemIsActive(5) Then
                         TypeCode = 17
                         _activeSection = _minDim
 

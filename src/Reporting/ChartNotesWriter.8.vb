@@ -22,11 +22,11 @@ Partial Friend NotInheritable Class ChartNotesWriter
 
             End If
 
-            If GlobalSettings.CurrentProcDataStorage.IsEnabled(1) Then
+            If GlobalSettings.CurrentProcDataStorage.ItemIsActive(1) Then
                 ProcDataHelpers.StoreDouble(XbarPoints(_titleFontSize).xbar, XbarPoints(_titleFontSize).Row, 1, 0)
             End If
 
-            If GlobalSettings.CurrentProcDataStorage.IsEnabled(2) Then
+            If GlobalSettings.CurrentProcDataStorage.ItemIsActive(2) Then
                 ' The second stored column holds the range when RangeChart = 0, otherwise the
                 ' standard deviation, matching the chart chosen for the limits.
                 If _parameters.RangeChart = 0 Then

@@ -72,7 +72,7 @@ Partial Friend NotInheritable Class ChartPanelState
                 .DistanceEucl = Math.Sqrt(.DistanceEucl)
                 _euclideanDistances(_currentIndex) = .DistanceEucl
                 _minkowskiDistances(_currentIndex) = .DistanceMink
-                If GlobalSettings.CurrentProcDataStorage.IsEnabled(1) Then
+                If GlobalSettings.CurrentProcDataStorage.ItemIsActive(1) Then
                     Select Case OutputMode
                         Case 0
                             ProcDataHelpers.StoreDouble(.DistanceEucl, .Row, 1, 0)
@@ -173,7 +173,7 @@ Partial Friend NotInheritable Class ChartPanelState
         _scaleX = 0
         _scaleY = 0
         For _currentIndex = 1 To _maxComparables
-            If GlobalSettings.CurrentProcDataStorage.IsEnabled(3) Then
+            If GlobalSettings.CurrentProcDataStorage.ItemIsActive(3) Then
                 ProcDataHelpers.StoreDouble(_compDataEntries(_orderArray(_currentIndex)).SalePriceAdj(_adjustmentSteps), _compDataEntries(_orderArray(_currentIndex)).Row, 3, 0)
             End If
             ' A strict comparison keeps the earliest ordered comparable when totals tie.
@@ -182,7 +182,7 @@ Partial Friend NotInheritable Class ChartPanelState
                 _groupCount = _currentIndex
             End If
             If (_currentIndex <= _averageCount) Then
-                If GlobalSettings.CurrentProcDataStorage.IsEnabled(4) Then
+                If GlobalSettings.CurrentProcDataStorage.ItemIsActive(4) Then
                     ProcDataHelpers.StoreDouble(_compDataEntries(_orderArray(_currentIndex)).SalePriceAdj(_adjustmentSteps), _compDataEntries(_orderArray(_currentIndex)).Row, 4, 0)
                 End If
                 _residualsArray(3) = _residualsArray(3) + _compDataEntries(_orderArray(_currentIndex)).SalePriceAdj(_adjustmentSteps)
@@ -211,7 +211,7 @@ Partial Friend NotInheritable Class ChartPanelState
         If (_scaleX > 0) Then
             _residualsArray(4) = _residualsArray(4) / _scaleX
         End If
-        If GlobalSettings.CurrentProcDataStorage.IsEnabled(2) Then
+        If GlobalSettings.CurrentProcDataStorage.ItemIsActive(2) Then
             ' Index 0 of the estimates is unused, so _marker is offset by one.
             ProcDataHelpers.StoreDouble(_residualsArray(_marker + 1), Components(SheetIndex).Row, 2, 0)
         End If

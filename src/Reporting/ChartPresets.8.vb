@@ -22,7 +22,7 @@ Partial Friend Module ChartPresets
             AxisHelper.ConfigureSymbol(RawDataSymbol, _SymbolShapes.CircleSymbol, 35.0F, Color.Black)
             LineValLabs.Active = _YesNo.Yes
             LineValLabs.RefType = _RefValGroupType.None
-            LineValLabs.Format.Init(0)
+            LineValLabs.Format.SetDefaults(0)
             LineValLabs.NumRefVals = 0
             ' NumRefVals is an upper bound, so 0 allocates one element. Index 0 must exist before
             ' the next two lines write to it.
@@ -389,7 +389,7 @@ Partial Friend Module ChartPresets
                 .Ref.MinRefPtStr = ""
                 .Ref.Label.InitNormalText10(1, "")
                 .Ref.Label.ApplyLayoutPreset(4)
-                .Ref.Format.Init(YNumFormat)
+                .Ref.Format.SetDefaults(YNumFormat)
                 .Ref.Characters = 8
                 .Ref.NumRefs = 0
                 ReDim .Ref.RefValue(.Ref.NumRefs)
@@ -422,7 +422,7 @@ Partial Friend Module ChartPresets
                 .Ref.MinRefPtStr = ""
                 .Ref.Label.InitNormalText10(1, "")
                 .Ref.Label.ApplyLayoutPreset(12)
-                .Ref.Format.Init(XNumFormat)
+                .Ref.Format.SetDefaults(XNumFormat)
                 .Ref.Characters = 8
                 .Ref.NumRefs = 0
                 ReDim .Ref.RefValue(.Ref.NumRefs)

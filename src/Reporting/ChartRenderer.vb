@@ -1035,7 +1035,7 @@ Namespace Reporting
 						Else
 							pBarChart.DataLabelFormat.NumDecimals = pBarChart.DataLabelFormat.NumCustomDecimals
 						End If
-						pBarChart.DataLabelFormat.UpdateFormat()
+						pBarChart.DataLabelFormat.BuildFormatStrings()
 						pBarChart.DataLabel.Text = ListSamples.FormatVariant(LabelNum, pBarChart.DataLabelFormat)
 						Select Case pBarChart.AxisScale
 							Case Enums._ParetoScale.Individual
@@ -1097,7 +1097,7 @@ Namespace Reporting
 							Else
 								pBarChart.DataLabelFormatPct.NumDecimals = pBarChart.DataLabelFormatPct.NumCustomDecimals
 							End If
-							pBarChart.DataLabelFormatPct.UpdateFormat()
+							pBarChart.DataLabelFormatPct.BuildFormatStrings()
 							pBarChart.DataLabelPct.Text = ListSamples.FormatVariant(PctValue, pBarChart.DataLabelFormatPct)
 							AxisHelper.DrawDataLabel(pBarChart.Formtype, PctTop, pBarChart.BarS.YMin, PctBase, pBarChart.Meta.Rotated, pBarChart.DataLabelPct, Enums._LabelPosition.Outside, XCenter, pBarChart.Axis(pBarChart.Meta.LoVert), pBarChart.Axis(pBarChart.Meta.LoHort), pGraphics)
 						End If

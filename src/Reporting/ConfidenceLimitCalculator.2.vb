@@ -17,7 +17,7 @@ Partial Friend NotInheritable Class ConfidenceLimitCalculator
                     ' the same column.
                     _columnIndex = .Stage
                     For _startRow = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
-                        If GlobalSettings.CurrentProcDataStorage.IsEnabled(_startRow) Then
+                        If GlobalSettings.CurrentProcDataStorage.ItemIsActive(_startRow) Then
                             ' Item numbers 1 to 5 map to estimate, standard error, lower limit,
                             ' upper limit and the first pressure value. Any higher item number
                             ' stores nothing.

@@ -25,10 +25,10 @@ Namespace Reporting
                     ChartHelpers.PollForCancel()
                     StyleMapper.AppendLine(_panel.RichTextBox_Notes, StringTable.ReadString(570508) & ColorIndex)
                 End If
-                If GlobalSettings.CurrentProcDataStorage.IsEnabled(1) Then
+                If GlobalSettings.CurrentProcDataStorage.ItemIsActive(1) Then
                     ProcDataHelpers.StoreDouble(_subgroups(ColorIndex).xbar, _subgroups(ColorIndex).Row, 1, 0)
                 End If
-                If GlobalSettings.CurrentProcDataStorage.IsEnabled(2) Then
+                If GlobalSettings.CurrentProcDataStorage.ItemIsActive(2) Then
                     ' Slot 2 gets the range when RangeChart is 0 and the standard deviation
                     ' otherwise, matching the second chart being drawn.
                     If _chartParams.RangeChart = 0 Then

@@ -158,13 +158,13 @@ Namespace Reporting
                     StyleMapper.AppendLine(Panel.RichTextBox_Notes, StringTable.ReadString(570508) & CStr(_maxIterations))
                 End If
 
-                If GlobalSettings.CurrentProcDataStorage.IsEnabled(1) Then
+                If GlobalSettings.CurrentProcDataStorage.ItemIsActive(1) Then
                     ' Column 1 always receives the subgroup mean, written at that subgroup's own
                     ' Row.
                     ProcDataHelpers.StoreDouble(_points(_maxIterations).xbar, _points(_maxIterations).Row, 1, 0)
                 End If
 
-                If GlobalSettings.CurrentProcDataStorage.IsEnabled(2) Then
+                If GlobalSettings.CurrentProcDataStorage.ItemIsActive(2) Then
                     ' Column 2 holds the range when RangeChart is 0 and the standard deviation
                     ' otherwise.
                     If _parameters.RangeChart = 0 Then

@@ -177,7 +177,7 @@ Partial Friend NotInheritable Class CorrelationAnalysis
 
       ' Only the NumXVars by NumXVars block of analysis variables is stored, so the controls are
       ' left out. The last argument is zero-based (Col2 - 1).
-      If GlobalSettings.CurrentProcDataStorage.IsEnabled(2) Then                            'then begin
+      If GlobalSettings.CurrentProcDataStorage.ItemIsActive(2) Then                            'then begin
 
          StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, StringTable.ReadString(835668))
          For Col = 1 To n.NumXVars
@@ -538,7 +538,7 @@ Partial Friend NotInheritable Class CorrelationAnalysis
          ComputePartialCorrelations(1, n)
       End If
 
-      If GlobalSettings.CurrentProcDataStorage.IsEnabled(1) Then
+      If GlobalSettings.CurrentProcDataStorage.ItemIsActive(1) Then
          StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, StringTable.ReadString(835668))
          For i = 1 To n.NumXVars
             If ((i Mod n.ModVal) = 0) Then

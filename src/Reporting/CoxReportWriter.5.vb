@@ -68,7 +68,7 @@ Partial Friend NotInheritable Class CoxReportWriter
                     For _activeIndex = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
 
                         'save only needed columns
-                        If GlobalSettings.CurrentProcDataStorage.IsEnabled(_activeIndex) Then
+                        If GlobalSettings.CurrentProcDataStorage.ItemIsActive(_activeIndex) Then
 
                             ' Only items that storage reports as enabled are written, and each
                             ' case number must match its item position.

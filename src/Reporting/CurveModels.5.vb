@@ -109,7 +109,7 @@ Partial Module CurveModels
           If SPIT.ScatterParms.GraphicsInitType = 1 Then
             SPT.GroupCount(iGroup) = SPT.Ex.NumPointsPerGroup
           Else
-            Select Case SPIT.ScatterParms.CF.FPT.RoutineSet
+            Select Case SPIT.ScatterParms.CurveFit.FPT.RoutineSet
               Case = 0
                 SPT.GroupCount(iGroup) = SPIT.ScatterParms.CG(iGroup).NumObs
               Case = 2
@@ -135,7 +135,7 @@ Partial Module CurveModels
         If SPT.ResidLine.Active <> 0 Then
           Needed_Calc = True
         End If
-        If SPIT.ScatterParms.CF.FPT.NoCI = 0 Then
+        If SPIT.ScatterParms.CurveFit.FPT.NoCI = 0 Then
           If (SPT.CLInd.Active Or SPT.CLIndFill.Active) <> 0 Then
             Needed_Calc = True
           End If
@@ -447,10 +447,10 @@ Partial Module CurveModels
                     ' back-transformed and, when Bias is set, bias-adjusted. The other routine
                     ' sets use CF through PI only.
                     PI.XVal = SUB_Group.Runs(0).Entries(iGroup).LineBaselines(I)
-                    PI.XTran = FitRoutines.ForwardTransformX(SPIT.ScatterParms.CF.FPT.XTransNo, PI.XVal)
+                    PI.XTran = FitRoutines.ForwardTransformX(SPIT.ScatterParms.CurveFit.FPT.XTransNo, PI.XVal)
                     TempX = SUB_Group.Runs(0).Entries(iGroup).LineBaselines(I)
-                    TranX = FitRoutines.ForwardTransformX(SPIT.ScatterParms.CF.FPT.XTransNo, TempX)
-                    Select Case SPIT.ScatterParms.CF.FPT.FuncType
+                    TranX = FitRoutines.ForwardTransformX(SPIT.ScatterParms.CurveFit.FPT.XTransNo, TempX)
+                    Select Case SPIT.ScatterParms.CurveFit.FPT.FuncType
                       Case = 1
                         .LineBaselines(I) = TempX
                         Select Case SPIT.ScatterParms.CF.FPT.RoutineSet
@@ -623,11 +623,11 @@ Partial Module CurveModels
               For I = 1 To SPT.CLInd.NumCalcs
                 ReDim PIL.P_V(SPT.PD.NumGroups)
                 PIL.XVal = PIL.XVal + Gap
-                PIL.XTran = FitRoutines.ForwardTransformX(SPIT.ScatterParms.CF.FPT.XTransNo, PIL.XVal)
+                PIL.XTran = FitRoutines.ForwardTransformX(SPIT.ScatterParms.CurveFit.FPT.XTransNo, PIL.XVal)
 
                 ' With FuncType 1 the fit receives the forward-transformed X, and with FuncType 2
                 ' it receives raw X. In both cases the stored X is the untransformed XVal.
-                Select Case SPIT.ScatterParms.CF.FPT.FuncType
+                Select Case SPIT.ScatterParms.CurveFit.FPT.FuncType
                   Case = 1
                     For iGroup2 = 1 To SPT.PD.NumGroups
                       ' Groups with no observations were given empty arrays above and are skipped.
@@ -746,7 +746,7 @@ Partial Module CurveModels
                 ReDim PIL.P_V(SPT.PD.NumGroups)
                 PIL.XVal = PIL.XVal + Gap
                 PIL.XTran = FitRoutines.ForwardTransformX(6, PIL.XVal)
-                If SPIT.ScatterParms.CF.FPT.FuncType = 1 Then
+                If SPIT.ScatterParms.CurveFit.FPT.FuncType = 1 Then
                   FitX = PIL.XTran
                 Else
                   FitX = PIL.XVal
@@ -857,7 +857,7 @@ Partial Module CurveModels
         ShowLegendLines = False
         If (SPT.RegLine.Active And SPT.Legend.TextLabels(1).Show) <> 0 Then ShowLegendLines = True
         If (SPT.ResidLine.Active And SPT.Legend.TextLabels(2).Show) <> 0 Then ShowLegendLines = True
-        If SPIT.ScatterParms.CF.FPT.NoCI = 0 Then
+        If SPIT.ScatterParms.CurveFit.FPT.NoCI = 0 Then
           If (SPT.CLInd.Active And SPT.Legend.TextLabels(3).Show) <> 0 Then ShowLegendLines = True
         End If
         If (SPT.Loess.Active And SPT.Legend.TextLabels(4).Show) <> 0 Then ShowLegendLines = True
@@ -1175,7 +1175,7 @@ Partial Module CurveModels
             Case = 35
               ' CI lines are drawn only when NoCI is 0. The lower and upper bounds are drawn as
               ' two separate curves.
-              If (SPT.CLInd.Active And (SPIT.ScatterParms.CF.FPT.NoCI = 0)) <> 0 Then
+              If (SPT.CLInd.Active And (SPIT.ScatterParms.CurveFit.FPT.NoCI = 0)) <> 0 Then
                 For iGroup = 1 To SUB_Group.Runs(SPT.CLInd.ID).Level
                   If SPT.GroupCount(iGroup) > 0 Then
                     With SUB_Group.Runs(SPT.CLInd.ID).Entries(iGroup)
@@ -1190,7 +1190,7 @@ Partial Module CurveModels
                 End If
               End If
             Case = 15
-              If (SPT.CLIndFill.Active And (SPIT.ScatterParms.CF.FPT.NoCI = 0)) <> 0 Then
+              If (SPT.CLIndFill.Active And (SPIT.ScatterParms.CurveFit.FPT.NoCI = 0)) <> 0 Then
                 For iGroup = 1 To SUB_Group.Runs(SPT.CLIndFill.ID).Level
                   If SPT.GroupCount(iGroup) > 0 Then
                     With SUB_Group.Runs(SPT.CLIndFill.ID).Entries(iGroup)

@@ -695,7 +695,7 @@ Partial Module PlotTypes
 				.Label.InitNormalText10(1, "")
 				.Label.ApplyLayoutPreset(11)
 
-				.Format.Reset(0)
+				.Format.SetDefaults(0)
 				.Characters = 8
 
 				.NumRefs = 0
@@ -739,7 +739,7 @@ Partial Module PlotTypes
 				.Label.InitNormalText10(1, "")
 				.Label.ApplyLayoutPreset(12)
 
-				.Format.Reset(0)
+				.Format.SetDefaults(0)
 				.Characters = 8
 
 				.NumRefs = 0

@@ -137,7 +137,7 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
       If GridRowSeventeen > 0 Then
         With ObservationTypesAlt(GridRowSeventeen)
           For column = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
-            If GlobalSettings.CurrentProcDataStorage.IsEnabled(column) = True Then
+            If GlobalSettings.CurrentProcDataStorage.ItemIsActive(column) = True Then
               Select Case column
                 Case 1 ' Predicted Group
                   If .PredGroup > 0 Then
@@ -214,7 +214,7 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
     Next GridRowTwelve
 
     ' Hessian
-    If GlobalSettings.CurrentProcDataStorage.IsEnabled(17) Then
+    If GlobalSettings.CurrentProcDataStorage.ItemIsActive(17) Then
       ' The Hessian is Passes by Passes. Row i goes to storage row i of item 17, and column j goes
       ' to slot j - 1. This runs independently of the observation loop.
       For GridRowTwelve = 1 To PrimaryCurve.Passes

@@ -70,7 +70,7 @@ Partial Friend NotInheritable Class ErrorBarPlotBuilder
             ' Stored values are written for every row, including rows marked missing.
             If GlobalSettings.CurrentProcDataStorage.Active Then
                 For ScanIndex = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
-                    If GlobalSettings.CurrentProcDataStorage.IsEnabled(ScanIndex) Then
+                    If GlobalSettings.CurrentProcDataStorage.ItemIsActive(ScanIndex) Then
                         Select Case ScanIndex
                             Case 1
                                 ProcDataHelpers.StoreDouble(ResultA.Curve.Predicted, CurrentResidual, ScanIndex, 0)

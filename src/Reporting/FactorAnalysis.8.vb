@@ -114,7 +114,7 @@ Namespace Reporting
             ' score columns and item 2 the second.
             For ColumnPointer = 1 To RecordCount
                 For ItemNum = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
-                    If GlobalSettings.CurrentProcDataStorage.IsEnabled(ItemNum) Then
+                    If GlobalSettings.CurrentProcDataStorage.ItemIsActive(ItemNum) Then
                         Select Case ItemNum
                             Case 1
                                 For ColumnCursor = 1 To GroupCount

@@ -24,7 +24,7 @@ Partial Friend NotInheritable Class FactorReportBuilder
                 With _cells(_headerHeight)
                     _bottomMargin = .Stage
                     For _pageCount = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
-                        If GlobalSettings.CurrentProcDataStorage.IsEnabled(_pageCount) Then
+                        If GlobalSettings.CurrentProcDataStorage.ItemIsActive(_pageCount) Then
                             Select Case _pageCount
                                 Case 1
                                     ProcDataHelpers.StoreDouble(.EndData.Stage3, _bottomMargin, _pageCount, 0)

@@ -17,7 +17,7 @@ Partial Friend NotInheritable Class FactorTableWriter
 					' Only item numbers 1 to 15 store a value; any other enabled item number falls
 					' through the Select and stores nothing.
 					For item As Integer = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
-						If GlobalSettings.CurrentProcDataStorage.IsEnabled(item) Then
+						If GlobalSettings.CurrentProcDataStorage.ItemIsActive(item) Then
 							Select Case item
 								Case 1
 									ProcDataHelpers.StoreDouble(.Loads.Primary, stage, item, 0)

@@ -140,7 +140,7 @@ Partial Friend NotInheritable Class FactorialAnalyzer
         If Len(ErrorMessage) > 0 Then Return
         If GlobalSettings.CurrentProcDataStorage.Active = False Then Return
 
-        If GlobalSettings.CurrentProcDataStorage.IsEnabled(1) Then
+        If GlobalSettings.CurrentProcDataStorage.ItemIsActive(1) Then
 
             For SampleIndex = 1 To SampleCount
 

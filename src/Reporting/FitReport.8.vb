@@ -449,10 +449,10 @@ BYE:
 
         For Fit.Row1 = 1 To Fit.FPT.NumObs
             ComputePredictionInterval(Fit)
-            If GlobalSettings.CurrentProcDataStorage.IsEnabled(1) Then
+            If GlobalSettings.CurrentProcDataStorage.ItemIsActive(1) Then
                 ProcDataHelpers.StoreDouble(Fit.YYHat, Fit.Row1, 1, 0)
             End If
-            If GlobalSettings.CurrentProcDataStorage.IsEnabled(2) Then
+            If GlobalSettings.CurrentProcDataStorage.ItemIsActive(2) Then
                 ProcDataHelpers.StoreDouble(Fit.ResidSng, Fit.Row1, 2, 0)
             End If
         Next Fit.Row1

@@ -61,7 +61,7 @@ Friend NotInheritable Partial Class FitReportWriter
 				'Assign to matrix
 				'
 				For I = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
-					If (GlobalSettings.CurrentProcDataStorage.IsEnabled(I) = True) Then
+					If (GlobalSettings.CurrentProcDataStorage.ItemIsActive(I) = True) Then
 						' Storage slot numbers fix the output: 1 predicted value, 2 lower limit, 3
 						' upper limit, 4 residual. Slots above 4 are skipped. The order matches
 						' panels 150 to 153 set up in ConfigureOutput.

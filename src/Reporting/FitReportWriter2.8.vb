@@ -435,9 +435,9 @@ Partial Friend NotInheritable Class FitReportWriter2
             If Fit.YTran(Fit.Row1) <> -1.7E+308 And Elev <> -1.7E+308 Then YHat = Fit.YTran(Fit.Row1) - Elev
             Triv1 = -1.7E+308
             If YHat <> -1.7E+308 And d2 > 0 Then Triv1 = YHat / d2
-            If GlobalSettings.CurrentProcDataStorage.IsEnabled(1) Then ProcDataHelpers.StoreDouble(NmNum, Fit.Row1, 1, 0)
-            If GlobalSettings.CurrentProcDataStorage.IsEnabled(2) Then ProcDataHelpers.StoreDouble(Term, Fit.Row1, 2, 0)
-            If GlobalSettings.CurrentProcDataStorage.IsEnabled(3) Then ProcDataHelpers.StoreDouble(Triv1, Fit.Row1, 3, 0)
+            If GlobalSettings.CurrentProcDataStorage.ItemIsActive(1) Then ProcDataHelpers.StoreDouble(NmNum, Fit.Row1, 1, 0)
+            If GlobalSettings.CurrentProcDataStorage.ItemIsActive(2) Then ProcDataHelpers.StoreDouble(Term, Fit.Row1, 2, 0)
+            If GlobalSettings.CurrentProcDataStorage.ItemIsActive(3) Then ProcDataHelpers.StoreDouble(Triv1, Fit.Row1, 3, 0)
         Next
 
     End Sub

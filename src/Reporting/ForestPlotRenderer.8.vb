@@ -178,8 +178,8 @@ Partial Module ForestPlotRenderer
             PlotData.Margin(0) = 12
             PlotData.Margin(1) = 30
 
-            DataLabelFormat.Initialize(0)
-            DataLabelFormatPct.Initialize(2)
+            DataLabelFormat.SetDefaults(0)
+            DataLabelFormatPct.SetDefaults(2)
             DataLabelPosition = 0
             DataLabel.SetLabel(0, "")
             DataLabel.ApplyLayoutPreset(14)
@@ -523,7 +523,7 @@ Partial Module ForestPlotRenderer
                 .Ref.Label.SetLabelText(1, "")
                 .Ref.Label.ApplyLayoutPreset(3)
                 .Ref.Label.ApplyLayoutPreset(4)
-                .Ref.Format.Initialize(0)
+                .Ref.Format.SetDefaults(0)
                 .Ref.Characters = 8
                 .Ref.NumRefs = 0
                 ' With NumRefs = 0 the arrays still hold one slot, index 0, which is filled with
@@ -563,7 +563,7 @@ Partial Module ForestPlotRenderer
                 .Ref.Label.SetLabelText(1, "")
                 .Ref.Label.ApplyLayoutPreset(4)
                 .Ref.Label.ApplyLayoutPreset(3)
-                .Ref.Format.Initialize(0)
+                .Ref.Format.SetDefaults(0)
                 .Ref.Characters = 8
                 .Ref.NumRefs = 0
                 ReDim .Ref.RefValue(.Ref.NumRefs)

@@ -156,8 +156,8 @@ Partial Module ForestPlotRenderer
             Serialize &= Sep & Axis(1).GetToClient
             Serialize &= Sep & DataLabel.GetToClient
             Serialize &= Sep & DataLabelPct.GetToClient
-            Serialize &= Sep & DataLabelFormat.GetToClient
-            Serialize &= Sep & DataLabelFormatPct.GetToClient
+            Serialize &= Sep & DataLabelFormat.Serialize
+            Serialize &= Sep & DataLabelFormatPct.Serialize
             Serialize &= Sep & DataLabelPosition.ToString
             Serialize &= Sep & GapGroup.ToString
             Serialize &= Sep & GapSubgroup.ToString

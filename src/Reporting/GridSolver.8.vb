@@ -277,7 +277,7 @@ Namespace Reporting
 
                     For i = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
 
-                        If GlobalSettings.CurrentProcDataStorage.IsEnabled(i) = True Then
+                        If GlobalSettings.CurrentProcDataStorage.ItemIsActive(i) = True Then
                             Select Case i
                                 Case 1
                                     ProcDataHelpers.StoreDouble(Double10, Int34, i, 0)

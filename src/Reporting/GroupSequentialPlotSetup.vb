@@ -1648,7 +1648,7 @@ Module GroupSequentialPlotSetup
                 .Ref.MinRefPtStr = ""
                 .Ref.Label.InitNormalText10(1, "")
                 .Ref.Label.ApplyLayoutPreset(11)
-                .Ref.Format.Initialize(0)
+                .Ref.Format.SetDefaults(0)
                 .Ref.Characters = 8
                 .Ref.NumRefs = 0
                 ReDim .Ref.RefValue(.Ref.NumRefs)
@@ -1689,7 +1689,7 @@ Module GroupSequentialPlotSetup
                 .Ref.MinRefPtStr = ""
                 .Ref.Label.InitNormalText10(1, "")
                 .Ref.Label.ApplyLayoutPreset(12)
-                .Ref.Format.Initialize(0)
+                .Ref.Format.SetDefaults(0)
                 .Ref.Characters = 8
                 .Ref.NumRefs = 0
                 ReDim .Ref.RefValue(.Ref.NumRefs)

@@ -380,7 +380,7 @@ Partial Module HistogramAxis
             .MinRefPtStr = ""
             .Label.InitPlainText8(1, "")
             .Label.ApplyLayoutPreset(12)
-            .Format.INIT(0)
+            .Format.SetDefaults(0)
             .Characters = 8
             .NumRefs = 0
             ' NumRefs = 0 still leaves one slot in RefValue and RefLab, index 0, set to 0 and an
@@ -414,7 +414,7 @@ Partial Module HistogramAxis
             .MinRefPtStr = ""
             .Label.InitPlainText8(1, "")
             .Label.ApplyLayoutPreset(12)
-            .Format.INIT(0)
+            .Format.SetDefaults(0)
             .Characters = 8
             .NumRefs = 0
             ReDim .RefValue(.NumRefs), .RefLab(.NumRefs)

@@ -81,7 +81,7 @@ Partial Module KMPlotFileModule
 			End With
 			With YRefValsLabs
 				.Active = _YesNo.Yes
-				.Format.Defaults(XNumFormat)
+				.Format.SetDefaults(XNumFormat)
 				.NumRefVals = 100
 				' ReDim with upper bound 100 gives 101 entries (0..100), and the loop fills all of
 				' them.
@@ -100,7 +100,7 @@ Partial Module KMPlotFileModule
 			End With
 			With XRefValsLabs
 				.Active = _YesNo.Yes
-				.Format.Defaults(YNumFormat)
+				.Format.SetDefaults(YNumFormat)
 				.NumRefVals = 100
 				ReDim .RefVals(.NumRefVals)
 				For i = 0 To .NumRefVals
@@ -345,7 +345,7 @@ Partial Module KMPlotFileModule
 				.MinRefPtStr = ""
 				.Label.InitNormalText10(1, "")
 				.Label.ApplyLayoutPreset(4)
-				.Format.Defaults(YNumFormat)
+				.Format.SetDefaults(YNumFormat)
 				.Characters = 8
 				.NumRefs = 0
 				ReDim .RefValue(.NumRefs), .RefLab(.NumRefs)
@@ -379,7 +379,7 @@ Partial Module KMPlotFileModule
 				.Ref.MinRefPtStr = ""
 				.Ref.Label.InitNormalText10(1, "")
 				.Ref.Label.ApplyLayoutPreset(12)
-				.Ref.Format.Defaults(XNumFormat)
+				.Ref.Format.SetDefaults(XNumFormat)
 				.Ref.Characters = 8
 				.Ref.NumRefs = 0
 				ReDim .Ref.RefValue(.Ref.NumRefs), .Ref.RefLab(.Ref.NumRefs)

@@ -721,7 +721,7 @@ Partial Module LegendDrawing
                 .Label.SetLabel(1, "")
                 .Label.ApplyLayoutPreset(3)
                 .Label.ApplyLayoutPreset(4)
-                .Format.Init(0)
+                .Format.SetDefaults(0)
                 .Characters = 8
                 .NumRefs = 0
                 ' NumRefs = 0 still allocates one slot at index 0, so it is set to a zero value
@@ -764,7 +764,7 @@ Partial Module LegendDrawing
                 .Label.SetLabel(1, "")
                 .Label.ApplyLayoutPreset(4)
                 .Label.ApplyLayoutPreset(3)
-                .Format.Init(0)
+                .Format.SetDefaults(0)
                 .Characters = 8
                 .NumRefs = 0
                 ReDim .RefValue(.NumRefs)

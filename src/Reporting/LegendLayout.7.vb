@@ -85,7 +85,7 @@ Partial Module LegendLayout
         Else
             pieChart.LegendLabelsValues.LabelFormat.NumDecimals = pieChart.LegendLabelsValues.LabelFormat.NumCustomDecimals
         End If
-        pieChart.LegendLabelsValues.LabelFormat.Formatl()
+        pieChart.LegendLabelsValues.LabelFormat.BuildFormatStrings()
 
         If pieChart.LegendLabelsPercents.LabelFormat.DecimalsAuto = True Then
             If dataMax > dataMin Then
@@ -99,7 +99,7 @@ Partial Module LegendLayout
         Else
             pieChart.LegendLabelsPercents.LabelFormat.NumDecimals = pieChart.LegendLabelsPercents.LabelFormat.NumCustomDecimals
         End If
-        pieChart.LegendLabelsPercents.LabelFormat.Formatl()
+        pieChart.LegendLabelsPercents.LabelFormat.BuildFormatStrings()
 
         For groupIndex As Integer = 1 To numGroups
             groupId = groupIndex

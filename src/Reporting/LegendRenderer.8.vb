@@ -652,7 +652,7 @@ Partial Module LegendRenderer
                 .Ref.Label.SetFormat(1, "")
                 .Ref.Label.ApplyLayoutPreset(3)
                 .Ref.Label.ApplyLayoutPreset(4)
-                .Ref.Format.Initialize(0)
+                .Ref.Format.SetDefaults(0)
                 .Ref.Characters = 8
                 .Ref.NumRefs = 0
                 ' NumRefs of 0 still leaves one slot, index 0, which is cleared next.
@@ -693,7 +693,7 @@ Partial Module LegendRenderer
                 .Ref.Label.SetFormat(1, "")
                 .Ref.Label.ApplyLayoutPreset(4)
                 .Ref.Label.ApplyLayoutPreset(3)
-                .Ref.Format.Initialize(0)
+                .Ref.Format.SetDefaults(0)
                 .Ref.Characters = 8
                 .Ref.NumRefs = 0
                 ReDim .Ref.RefValue(.Ref.NumRefs)

@@ -104,7 +104,7 @@ Partial Friend NotInheritable Class LikelihoodCalculator2
                     End If
 
                     For CurrentVar = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
-                        If GlobalSettings.CurrentProcDataStorage.IsEnabled(CurrentVar) Then
+                        If GlobalSettings.CurrentProcDataStorage.ItemIsActive(CurrentVar) Then
                             Select Case CurrentVar
                                 Case 1
                                     ProcDataHelpers.StoreDouble(.Upper, _rowIndex, CurrentVar, 0)
@@ -163,7 +163,7 @@ Partial Friend NotInheritable Class LikelihoodCalculator2
 
         ' The covariance matrix is written once, after the row loop. _rowIndex is reused here as
         ' the matrix row, so it fills storage rows 1 to NumXs, whatever the row count.
-        If GlobalSettings.CurrentProcDataStorage.IsEnabled(12) AndAlso _context.Model.NumXs > 0 Then
+        If GlobalSettings.CurrentProcDataStorage.ItemIsActive(12) AndAlso _context.Model.NumXs > 0 Then
             For _rowIndex = 1 To _context.Model.NumXs
                 For _tickCount = 1 To _context.Model.NumXs
                     ProcDataHelpers.StoreDouble(_subModel.XXI(_rowIndex, _tickCount), _rowIndex, 12, _tickCount - 1)

@@ -139,7 +139,7 @@ Partial Friend NotInheritable Class ModelFitter2
          ' Items 1 to 4 are the prediction, lower limit, upper limit and residual. All come from
          ' ComputeObservation just above, so it must run first.
          For TermIndex = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
-            If GlobalSettings.CurrentProcDataStorage.IsEnabled(TermIndex) Then
+            If GlobalSettings.CurrentProcDataStorage.ItemIsActive(TermIndex) Then
                Select Case TermIndex
                   Case 1
                      ProcDataHelpers.StoreDouble(ConfidenceLevel, SpareIndex, TermIndex, 0)

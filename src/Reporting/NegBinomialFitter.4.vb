@@ -292,7 +292,7 @@ Namespace Reporting
 						Lower = .Predicted - Prj.ZAlpha * .Predicted * SePred
 						Upper = .Predicted + Prj.ZAlpha * .Predicted * SePred
 						For Item = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
-							If GlobalSettings.CurrentProcDataStorage.IsEnabled(Item) Then
+							If GlobalSettings.CurrentProcDataStorage.ItemIsActive(Item) Then
 								Select Case Item
 									Case 1
 										ProcDataHelpers.StoreDouble(.Predicted, Row, Item, 0)
@@ -338,7 +338,7 @@ Namespace Reporting
 				End If
 			Next 'Row
 			' This is written once after the rows. R indexes the Hessian row, not a data row.
-			If GlobalSettings.CurrentProcDataStorage.IsEnabled(9) Then
+			If GlobalSettings.CurrentProcDataStorage.ItemIsActive(9) Then
 				For R = 1 To Prj.Mdl.NumXs
 					For C = 1 To Prj.Mdl.NumXs
 						ProcDataHelpers.StoreDouble(PTemp.HessInv(R, C), R, 9, C - 1)

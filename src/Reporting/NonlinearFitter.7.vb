@@ -121,7 +121,7 @@ Namespace Reporting
                 ' Storage items 1-4 are the fit, the lower limit, the upper limit and the
                 ' residual. Only the items the user enabled are written.
                 For _termIndex = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
-                    If GlobalSettings.CurrentProcDataStorage.IsEnabled(_termIndex) Then
+                    If GlobalSettings.CurrentProcDataStorage.ItemIsActive(_termIndex) Then
                         Select Case _termIndex
                             Case 1
                                 ProcDataHelpers.StoreDouble(_finalValue, _dataRowCount, _termIndex, 0)

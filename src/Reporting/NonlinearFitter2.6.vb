@@ -88,7 +88,7 @@ Namespace Reporting
             For SpareInt40 = 1 To Fit.FPT.NumObs
                 ComputeObservation()
                 For ParamIndex = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
-                    If GlobalSettings.CurrentProcDataStorage.IsEnabled(ParamIndex) = True Then
+                    If GlobalSettings.CurrentProcDataStorage.ItemIsActive(ParamIndex) = True Then
                         ' Column 1 holds the fit, 2 the lower limit, 3 the upper limit and 4 the
                         ' residual.
                         If ParamIndex = 1 Then

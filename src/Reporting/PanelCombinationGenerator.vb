@@ -158,7 +158,7 @@ Friend NotInheritable Class PanelCombinationGenerator
             n2 = n2 * LevC(i)
         Next i
         Cursor.Current = Cursors.Default
-        If GlobalSettings.CurrentProcDataStorage.IsEnabled(1) = True Then
+        If GlobalSettings.CurrentProcDataStorage.ItemIsActive(1) = True Then
             nc = 0
             For i = 1 To FacLet
                 nc = nc + 1

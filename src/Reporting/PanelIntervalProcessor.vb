@@ -210,10 +210,10 @@ Namespace Reporting
 
                     ' Slot 1 holds the interval and slot 2 the status. Each is written only when
                     ' enabled.
-                    If GlobalSettings.CurrentProcDataStorage.IsEnabled(1) Then
+                    If GlobalSettings.CurrentProcDataStorage.ItemIsActive(1) Then
                         ProcDataHelpers.StoreDouble(Interval, Row, 1, 0)
                     End If
-                    If GlobalSettings.CurrentProcDataStorage.IsEnabled(2) Then
+                    If GlobalSettings.CurrentProcDataStorage.ItemIsActive(2) Then
                         ProcDataHelpers.StoreDouble(EventStatus, Row, 2, 0)
                     End If
                 End If

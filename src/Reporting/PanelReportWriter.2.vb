@@ -38,7 +38,7 @@ Namespace Reporting
             End If
             If (_model.Nobs > 0) Then
                 ' The array holds at most one residual per observation.
-                ReDim _model.A.Resid(_model.Nobs)
+                ReDim _model.ArrayData.Resid(_model.Nobs)
             Else
                 _model.FormError = StringTable.ReadString(922830)
                 ' With no observations, FormError is set and every statistic after this point is
@@ -61,7 +61,7 @@ Namespace Reporting
 
             For Mode = 1 To _model.Nobs
 
-                Count = _model.A.RowUsed(Mode)
+                Count = _model.ArrayData.RowUsed(Mode)
                 Call RegressionReport4.ComputePrediction(Count, PrimarySeries, _model)
                 ' Every 200 rows the loop polls for cancellation and logs progress.
                 If (Mode Mod 200 = 0) Then
@@ -80,7 +80,7 @@ Namespace Reporting
                         For _loopIndex = 0 To _model.NAX
                             ' The intercept's index 0 is stored in column NAX1, and slopes are
                             ' stored in their own column.
-                            _currentIndex = _model.i(_loopIndex)
+                            _currentIndex = _model.Indices(_loopIndex)
                             If (_currentIndex <> 0) Then
                                 Matrix(Mode, _currentIndex) = PrimarySeries.ObservationData.DfBetas(_currentIndex)
                             Else
@@ -123,19 +123,19 @@ Namespace Reporting
                         _model.NumNoMissResid = _model.NumNoMissResid + 1
                         ' Non-missing residuals are packed from index 1. NumNoMissResid gives the
                         ' filled length used when trimming below.
-                        _model.A.Resid(_model.NumNoMissResid) = PrimarySeries.ObservationData.Resid
+                        _model.ArrayData.Resid(_model.NumNoMissResid) = PrimarySeries.ObservationData.Resid
                     End If
                 Else
                     If (_model.DfBetasFlag = 1) Then
                         For _loopIndex = 1 To _model.NAX1
-                            _currentIndex = _model.i(_loopIndex)
+                            _currentIndex = _model.Indices(_loopIndex)
                             Matrix(Mode, _currentIndex) = -1.7E+308
                         Next
                     End If
                 End If
                 If (GlobalSettings.CurrentProcDataStorage.Active) Then
                     For _currentIndex = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
-                        If (GlobalSettings.CurrentProcDataStorage.IsEnabled(_currentIndex)) Then
+                        If (GlobalSettings.CurrentProcDataStorage.ItemIsActive(_currentIndex)) Then
                             Select Case _currentIndex
                                 Case 1
                                     Call ProcDataHelpers.StoreDouble(PrimarySeries.ObservationData.Predicted, Count, _currentIndex, 0)
@@ -170,7 +170,7 @@ Namespace Reporting
                                 Case 16
                                     If (Count > 0) Then
                                         For Flags = _model.Mdl.NoInt To _model.NAX
-                                            Sequence = _model.i(Flags)
+                                            Sequence = _model.Indices(Flags)
                                             ' Columns start at 0 whether or not the intercept is
                                             ' included.
                                             Call ProcDataHelpers.StoreDouble(PrimarySeries.ObservationData.DfBetas(Sequence), Count, _currentIndex, Flags - _model.Mdl.NoInt)
@@ -178,7 +178,7 @@ Namespace Reporting
                                     End If
                                 Case 19
                                     For Flags = 1 To _model.NAX
-                                        Sequence = _model.i(Flags)
+                                        Sequence = _model.Indices(Flags)
                                         Call ProcDataHelpers.StoreDouble(PrimarySeries.Observations.Xd(Sequence), Count, _currentIndex, Flags - 1)
                                     Next
                             End Select
@@ -188,18 +188,18 @@ Namespace Reporting
             Next
 
             If (GlobalSettings.CurrentProcDataStorage.Active) Then
-                If (GlobalSettings.CurrentProcDataStorage.IsEnabled(17) Or GlobalSettings.CurrentProcDataStorage.IsEnabled(18)) Then
+                If (GlobalSettings.CurrentProcDataStorage.ItemIsActive(17) Or GlobalSettings.CurrentProcDataStorage.ItemIsActive(18)) Then
                     ' XXI is built only when slot 17 or 18 is requested. Slot 18 scales it by MSE
                     ' and writes the missing marker when MSE is negative.
                     Call RegressionCalculations.BuildXxInverse(_model)
-                    If (GlobalSettings.CurrentProcDataStorage.IsEnabled(17)) Then
+                    If (GlobalSettings.CurrentProcDataStorage.ItemIsActive(17)) Then
                         For _currentIndex = 1 To _model.NAX + Math.Abs(_model.Mdl.Intercept)
                             For Sequence = 1 To _model.NAX + Math.Abs(_model.Mdl.Intercept)
                                 Call ProcDataHelpers.StoreDouble(_model.Mat.PredictorInverse(_currentIndex, Sequence), Sequence, 17, _currentIndex - 1)
                             Next
                         Next
                     End If
-                    If (GlobalSettings.CurrentProcDataStorage.IsEnabled(18)) Then
+                    If (GlobalSettings.CurrentProcDataStorage.ItemIsActive(18)) Then
                         For _currentIndex = 1 To _model.NAX + Math.Abs(_model.Mdl.Intercept)
                             For Sequence = 1 To _model.NAX + Math.Abs(_model.Mdl.Intercept)
                                 If (_model.MSE >= 0.0) Then
@@ -226,14 +226,14 @@ Namespace Reporting
             Call StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, StringTable.ReadString(597025))
             Call CriticalValueTable.ResetOmnibusResult(_model.Ntd)
             If (_model.NumNoMissResid > 0) Then
-                ReDim Preserve _model.A.Resid(_model.NumNoMissResid)
-                Call MultiGroupAnalysis.ComputeSeriesSums(CDbl(_model.NumNoMissResid), _model.A.Resid, 0.0, _model.Ntd.MaxMoments, _model.Mat.SsResid, _model.Mat.MuResid, _panelForm)
+                ReDim Preserve _model.ArrayData.Resid(_model.NumNoMissResid)
+                Call MultiGroupAnalysis.ComputeSeriesSums(CDbl(_model.NumNoMissResid), _model.ArrayData.Resid, 0.0, _model.Ntd.MaxMoments, _model.Mat.SsResid, _model.Mat.MuResid, _panelForm)
                 Call CriticalValueTable.ComputeMomentTests(CDbl(_model.NumNoMissResid), _model.Mat.SsResid, _model.Mat.MuResid, _model.Ntd)
                 ' Sorting must come before the Shapiro-Wilk and Anderson-Darling calls, because
                 ' both work on ordered residuals. The moment sums above do not depend on order.
-                Call ArraySorter.SortLeadingDoubles(_model.NumNoMissResid, _model.A.Resid)
-                Call ShapiroWilk.Shapiro(CInt(_model.NumNoMissResid), _model.A.Resid, _model.SWilk, _model.SWilkProb, Depth)
-                Call ShapiroWilk.Anderson(CInt(_model.NumNoMissResid), _model.A.Resid, 2, _model.AD, _model.ADProb, Depth)
+                Call ArraySorter.SortLeadingDoubles(_model.NumNoMissResid, _model.ArrayData.Resid)
+                Call ShapiroWilk.Shapiro(CInt(_model.NumNoMissResid), _model.ArrayData.Resid, _model.SWilk, _model.SWilkProb, Depth)
+                Call ShapiroWilk.Anderson(CInt(_model.NumNoMissResid), _model.ArrayData.Resid, 2, _model.AD, _model.ADProb, Depth)
                 Call ChartHelpers.PollForCancel()
             End If
 

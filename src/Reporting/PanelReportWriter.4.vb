@@ -52,7 +52,7 @@ Partial Friend NotInheritable Class PanelReportWriter
                        )
                 End With
             End If
-            Count = _model.A.RowUsed(Mode)
+            Count = _model.ArrayData.RowUsed(Mode)
             RegressionReport4.ComputePrediction(Count, PrimarySeries, _model)
             ' A fresh array for each row keeps values from the previous row from carrying over.
             ' Slots 5 and 6 in Priority 3 are filled only conditionally and stay empty otherwise.

@@ -92,7 +92,7 @@ Namespace Reporting
                     ChartHelpers.PollForCancel()
                 End If
                 For _loopIndex = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
-                    If GlobalSettings.CurrentProcDataStorage.IsEnabled(_loopIndex) Then
+                    If GlobalSettings.CurrentProcDataStorage.ItemIsActive(_loopIndex) Then
                         Select Case _loopIndex
                             Case 1
                                 ' The stored items are, in order: prediction, lower limit, upper

@@ -868,11 +868,11 @@ Namespace Reporting
                         ' squared replaces the group value. With OverrideLinReg 2, FBeta(0)
                         ' becomes the shared slope and FBeta(Grp) becomes the group's intercept.
                         If (PL.PlotSubType = _PlotSubType.ManyGroupsTrendLineANCOVA Or PL.PlotSubType = _PlotSubType.ManyGroupsTrendLineANCOVA2G) AndAlso SPIn.ScatterParms.GraphicsInitType <> 1 AndAlso SPIn.ScatterParms.OverrideLinReg >= 1 Then
-                            Accum(Grp).TabStopWidth = SPIn.ScatterParms.CF.R2
+                            Accum(Grp).TabStopWidth = SPIn.ScatterParms.CurveFit.R2
 
                             If SPIn.ScatterParms.OverrideLinReg = 2 Then
-                                Accum(Grp).PageHeight = SPIn.ScatterParms.CF.FBeta(0)
-                                Accum(Grp).PageWidth = SPIn.ScatterParms.CF.FBeta(Grp)
+                                Accum(Grp).PageHeight = SPIn.ScatterParms.CurveFit.FBeta(0)
+                                Accum(Grp).PageWidth = SPIn.ScatterParms.CurveFit.FBeta(Grp)
                             End If
                         End If
 

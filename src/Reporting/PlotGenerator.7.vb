@@ -195,7 +195,7 @@ Namespace Reporting
 				End If
 
 				' Limits are computed only when the lower or upper item is enabled.
-				If GlobalSettings.CurrentProcDataStorage.IsEnabled(2) Or GlobalSettings.CurrentProcDataStorage.IsEnabled(3) Then
+				If GlobalSettings.CurrentProcDataStorage.ItemIsActive(2) Or GlobalSettings.CurrentProcDataStorage.ItemIsActive(3) Then
 					SolveSystem()
 					If ScratchValueC <> -1.7E+308 Then
 						' A symmetric band, e.g. 10 ± 2 × 1.5 gives 13 and 7.
@@ -208,7 +208,7 @@ Namespace Reporting
 				End If
 
 				For CharIndex = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
-					If GlobalSettings.CurrentProcDataStorage.IsEnabled(CharIndex) Then
+					If GlobalSettings.CurrentProcDataStorage.ItemIsActive(CharIndex) Then
 						' Item 1 is the prediction, 2 the lower limit, 3 the upper limit, 4 the
 						' residual.
 						Select Case CharIndex

@@ -117,21 +117,21 @@ Partial Module PlotLayout
                 BA.NoIntFlag = 0
         End Select
 
-        If BAIn.SpInParms.Agr.DataFlag = 0 Then
-            BAIn.SpInParms.Agr.DiffMean = 1.0#
-            BAIn.SpInParms.Agr.DiffSD = 20.0#
-            BAIn.SpInParms.Agr.DiffMeanLCL = BAIn.SpInParms.Agr.DiffMean - 5.0#
-            BAIn.SpInParms.Agr.DiffMeanUCL = BAIn.SpInParms.Agr.DiffMean + 5.0#
-            BAIn.SpInParms.Agr.LmtMultiplier = 2.0#
+        If BAIn.SpInParms.Agreement.DataFlag = 0 Then
+            BAIn.SpInParms.Agreement.DiffMean = 1.0#
+            BAIn.SpInParms.Agreement.DiffSD = 20.0#
+            BAIn.SpInParms.Agreement.DiffMeanLCL = BAIn.SpInParms.Agreement.DiffMean - 5.0#
+            BAIn.SpInParms.Agreement.DiffMeanUCL = BAIn.SpInParms.Agreement.DiffMean + 5.0#
+            BAIn.SpInParms.Agreement.LmtMultiplier = 2.0#
             ' With DataFlag 0 the agreement values are fixed: mean 1, SD 20 and multiplier 2. That
             ' gives limits of 1 - 40 = -39 and 1 + 40 = 41, and every confidence interval spans 5
             ' on either side of its line.
-            BAIn.SpInParms.Agr.LowLimit = BAIn.SpInParms.Agr.DiffMean - BAIn.SpInParms.Agr.LmtMultiplier * BAIn.SpInParms.Agr.DiffSD
-            BAIn.SpInParms.Agr.LowLimitLCL = BAIn.SpInParms.Agr.LowLimit - 5.0#
-            BAIn.SpInParms.Agr.LowLimitUCL = BAIn.SpInParms.Agr.LowLimit + 5.0#
-            BAIn.SpInParms.Agr.UpLimit = BAIn.SpInParms.Agr.DiffMean + BAIn.SpInParms.Agr.LmtMultiplier * BAIn.SpInParms.Agr.DiffSD
-            BAIn.SpInParms.Agr.UpLimitLCL = BAIn.SpInParms.Agr.UpLimit - 5.0#
-            BAIn.SpInParms.Agr.UpLimitUCL = BAIn.SpInParms.Agr.UpLimit + 5.0#
+            BAIn.SpInParms.Agreement.LowLimit = BAIn.SpInParms.Agreement.DiffMean - BAIn.SpInParms.Agreement.LmtMultiplier * BAIn.SpInParms.Agreement.DiffSD
+            BAIn.SpInParms.Agreement.LowLimitLCL = BAIn.SpInParms.Agreement.LowLimit - 5.0#
+            BAIn.SpInParms.Agreement.LowLimitUCL = BAIn.SpInParms.Agreement.LowLimit + 5.0#
+            BAIn.SpInParms.Agreement.UpLimit = BAIn.SpInParms.Agreement.DiffMean + BAIn.SpInParms.Agreement.LmtMultiplier * BAIn.SpInParms.Agreement.DiffSD
+            BAIn.SpInParms.Agreement.UpLimitLCL = BAIn.SpInParms.Agreement.UpLimit - 5.0#
+            BAIn.SpInParms.Agreement.UpLimitUCL = BAIn.SpInParms.Agreement.UpLimit + 5.0#
         End If
 
         ' set up alpha's for fill colors - set just in case not set in overlay options
@@ -768,23 +768,23 @@ Partial Module PlotLayout
                 ' The agreement lines widen the vertical range only when more than one row was
                 ' kept. Each value counts only when its line or fill is active.
                 If NN > 1 Then
-                    PlotFormFactory.AccumulateValueRange(BA.DiffLine.Active, BAIn.SpInParms.Agr.DiffMean, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.DiffCILine.Active, BAIn.SpInParms.Agr.DiffMeanLCL, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.DiffCIFill.Active, BAIn.SpInParms.Agr.DiffMeanLCL, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.DiffCILine.Active, BAIn.SpInParms.Agr.DiffMeanUCL, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.DiffCIFill.Active, BAIn.SpInParms.Agr.DiffMeanUCL, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.LowerLine.Active, BAIn.SpInParms.Agr.LowLimit, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.LimitsFill.Active, BAIn.SpInParms.Agr.LowLimit, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.LowerCILine.Active, BAIn.SpInParms.Agr.LowLimitLCL, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.LowerCIFill.Active, BAIn.SpInParms.Agr.LowLimitLCL, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.LowerCILine.Active, BAIn.SpInParms.Agr.LowLimitUCL, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.LowerCIFill.Active, BAIn.SpInParms.Agr.LowLimitUCL, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.UpperLine.Active, BAIn.SpInParms.Agr.UpLimit, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.LimitsFill.Active, BAIn.SpInParms.Agr.UpLimit, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.UpperCILine.Active, BAIn.SpInParms.Agr.UpLimitLCL, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.UpperCIFill.Active, BAIn.SpInParms.Agr.UpLimitLCL, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.UpperCILine.Active, BAIn.SpInParms.Agr.UpLimitUCL, YMin, YMax)
-                    PlotFormFactory.AccumulateValueRange(BA.UpperCIFill.Active, BAIn.SpInParms.Agr.UpLimitUCL, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.DiffLine.Active, BAIn.SpInParms.Agreement.DiffMean, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.DiffCILine.Active, BAIn.SpInParms.Agreement.DiffMeanLCL, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.DiffCIFill.Active, BAIn.SpInParms.Agreement.DiffMeanLCL, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.DiffCILine.Active, BAIn.SpInParms.Agreement.DiffMeanUCL, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.DiffCIFill.Active, BAIn.SpInParms.Agreement.DiffMeanUCL, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.LowerLine.Active, BAIn.SpInParms.Agreement.LowLimit, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.LimitsFill.Active, BAIn.SpInParms.Agreement.LowLimit, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.LowerCILine.Active, BAIn.SpInParms.Agreement.LowLimitLCL, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.LowerCIFill.Active, BAIn.SpInParms.Agreement.LowLimitLCL, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.LowerCILine.Active, BAIn.SpInParms.Agreement.LowLimitUCL, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.LowerCIFill.Active, BAIn.SpInParms.Agreement.LowLimitUCL, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.UpperLine.Active, BAIn.SpInParms.Agreement.UpLimit, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.LimitsFill.Active, BAIn.SpInParms.Agreement.UpLimit, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.UpperCILine.Active, BAIn.SpInParms.Agreement.UpLimitLCL, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.UpperCIFill.Active, BAIn.SpInParms.Agreement.UpLimitLCL, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.UpperCILine.Active, BAIn.SpInParms.Agreement.UpLimitUCL, YMin, YMax)
+                    PlotFormFactory.AccumulateValueRange(BA.UpperCIFill.Active, BAIn.SpInParms.Agreement.UpLimitUCL, YMin, YMax)
                 End If
 
                 ' Set up the horizontal axes
@@ -1458,45 +1458,45 @@ Partial Module PlotLayout
                         Case 49     ' Mean difference
                             If BA.DiffLine.Active Then
                                 For j = 1 To 1
-                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SpInParms.Agr.DiffMean, BA.DiffLine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
+                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SpInParms.Agreement.DiffMean, BA.DiffLine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
                                 Next j
                             End If
 
                         Case 50     ' lower limit difference
                             If BA.LowerLine.Active Then
                                 For j = 1 To 1
-                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SpInParms.Agr.LowLimit, BA.LowerLine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
+                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SpInParms.Agreement.LowLimit, BA.LowerLine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
                                 Next j
                             End If
 
                         Case 51     ' upper limit difference
                             If BA.UpperLine.Active Then
                                 For j = 1 To 1
-                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SpInParms.Agr.UpLimit, BA.UpperLine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
+                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SpInParms.Agreement.UpLimit, BA.UpperLine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
                                 Next j
                             End If
 
                         Case 52     ' mean diff confidence intervals
                             If BA.DiffCILine.Active Then
                                 For j = 1 To 1
-                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SpInParms.Agr.DiffMeanLCL, BA.DiffCILine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
-                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SpInParms.Agr.DiffMeanUCL, BA.DiffCILine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
+                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SpInParms.Agreement.DiffMeanLCL, BA.DiffCILine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
+                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SpInParms.Agreement.DiffMeanUCL, BA.DiffCILine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
                                 Next j
                             End If
 
                         Case 53     ' lower limit CI
                             If BA.LowerCILine.Active Then
                                 For j = 1 To 1
-                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SpInParms.Agr.LowLimitLCL, BA.LowerCILine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
-                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SpInParms.Agr.LowLimitUCL, BA.LowerCILine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
+                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SpInParms.Agreement.LowLimitLCL, BA.LowerCILine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
+                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SpInParms.Agreement.LowLimitUCL, BA.LowerCILine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
                                 Next j
                             End If
 
                         Case 54     ' upper limit CI
                             If BA.UpperCILine.Active Then
                                 For j = 1 To 1
-                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SpInParms.Agr.UpLimitLCL, BA.UpperCILine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
-                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SpInParms.Agr.UpLimitUCL, BA.UpperCILine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
+                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SpInParms.Agreement.UpLimitLCL, BA.UpperCILine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
+                                    AxisHelper.DrawHorizontalLineAt(0, j, BAIn.SpInParms.Agreement.UpLimitUCL, BA.UpperCILine, BA.Meta, BA.Axis(2), BA.Symbols, g1)
                                 Next j
                             End If
 
@@ -1518,10 +1518,10 @@ Partial Module PlotLayout
                                 Px(2) = BA.Axis(3).Ref.DataMaxNice
                                 Px(3) = BA.Axis(3).Ref.DataMaxNice
                                 Px(4) = BA.Axis(3).Ref.DataMinNice
-                                Py(1) = BAIn.SpInParms.Agr.LowLimit
-                                Py(2) = BAIn.SpInParms.Agr.LowLimit
-                                Py(3) = BAIn.SpInParms.Agr.UpLimit
-                                Py(4) = BAIn.SpInParms.Agr.UpLimit
+                                Py(1) = BAIn.SpInParms.Agreement.LowLimit
+                                Py(2) = BAIn.SpInParms.Agreement.LowLimit
+                                Py(3) = BAIn.SpInParms.Agreement.UpLimit
+                                Py(4) = BAIn.SpInParms.Agreement.UpLimit
                                 AxisHelper.DrawPolygonSet(4, Px, Py, AxisHelper.SelectFillFormat(1, BA.LimitsFill, BA.DiffLine.Line, BA.Symbols), BA.Meta, g1)
                                 If Worker.CancellationPending Then Exit Sub
                             End If
@@ -1534,10 +1534,10 @@ Partial Module PlotLayout
                                 Px(2) = BA.Axis(3).Ref.DataMaxNice
                                 Px(3) = BA.Axis(3).Ref.DataMaxNice
                                 Px(4) = BA.Axis(3).Ref.DataMinNice
-                                Py(1) = BAIn.SpInParms.Agr.DiffMeanLCL
-                                Py(2) = BAIn.SpInParms.Agr.DiffMeanLCL
-                                Py(3) = BAIn.SpInParms.Agr.DiffMeanUCL
-                                Py(4) = BAIn.SpInParms.Agr.DiffMeanUCL
+                                Py(1) = BAIn.SpInParms.Agreement.DiffMeanLCL
+                                Py(2) = BAIn.SpInParms.Agreement.DiffMeanLCL
+                                Py(3) = BAIn.SpInParms.Agreement.DiffMeanUCL
+                                Py(4) = BAIn.SpInParms.Agreement.DiffMeanUCL
                                 AxisHelper.DrawPolygonSet(4, Px, Py, AxisHelper.SelectFillFormat(1, BA.DiffCIFill, BA.DiffCILine.Line, BA.Symbols), BA.Meta, g1)
                                 If Worker.CancellationPending Then Exit Sub
                             End If
@@ -1550,10 +1550,10 @@ Partial Module PlotLayout
                                 Px(2) = BA.Axis(3).Ref.DataMaxNice
                                 Px(3) = BA.Axis(3).Ref.DataMaxNice
                                 Px(4) = BA.Axis(3).Ref.DataMinNice
-                                Py(1) = BAIn.SpInParms.Agr.LowLimitLCL
-                                Py(2) = BAIn.SpInParms.Agr.LowLimitLCL
-                                Py(3) = BAIn.SpInParms.Agr.LowLimitUCL
-                                Py(4) = BAIn.SpInParms.Agr.LowLimitUCL
+                                Py(1) = BAIn.SpInParms.Agreement.LowLimitLCL
+                                Py(2) = BAIn.SpInParms.Agreement.LowLimitLCL
+                                Py(3) = BAIn.SpInParms.Agreement.LowLimitUCL
+                                Py(4) = BAIn.SpInParms.Agreement.LowLimitUCL
                                 AxisHelper.DrawPolygonSet(4, Px, Py, AxisHelper.SelectFillFormat(1, BA.LowerCIFill, BA.LowerCILine.Line, BA.Symbols), BA.Meta, g1)
                                 If Worker.CancellationPending Then Exit Sub
                             End If
@@ -1566,10 +1566,10 @@ Partial Module PlotLayout
                                 Px(2) = BA.Axis(3).Ref.DataMaxNice
                                 Px(3) = BA.Axis(3).Ref.DataMaxNice
                                 Px(4) = BA.Axis(3).Ref.DataMinNice
-                                Py(1) = BAIn.SpInParms.Agr.UpLimitLCL
-                                Py(2) = BAIn.SpInParms.Agr.UpLimitLCL
-                                Py(3) = BAIn.SpInParms.Agr.UpLimitUCL
-                                Py(4) = BAIn.SpInParms.Agr.UpLimitUCL
+                                Py(1) = BAIn.SpInParms.Agreement.UpLimitLCL
+                                Py(2) = BAIn.SpInParms.Agreement.UpLimitLCL
+                                Py(3) = BAIn.SpInParms.Agreement.UpLimitUCL
+                                Py(4) = BAIn.SpInParms.Agreement.UpLimitUCL
 
                                 AxisHelper.DrawPolygonSet(4, Px, Py, AxisHelper.SelectFillFormat(1, BA.UpperCIFill, BA.UpperCILine.Line, BA.Symbols), BA.Meta, g1)
                                 If Worker.CancellationPending Then Exit Sub

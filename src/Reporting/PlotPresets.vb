@@ -1830,7 +1830,7 @@ Module PlotPresets
                 .Label.InitNormalText10(1,
                                         "")
                 .Label.ApplyLayoutPreset(11)
-                .Format.Reset(0)
+                .Format.SetDefaults(0)
                 .Characters = 8
                 .NumRefs = 0
                 ' With NumRefs 0, RefValue and RefLab still get index 0, set to 0 and an empty
@@ -1875,7 +1875,7 @@ Module PlotPresets
                 .Label.InitNormalText10(1,
                                         "")
                 .Label.ApplyLayoutPreset(12)
-                .Format.Reset(0)
+                .Format.SetDefaults(0)
                 .Characters = 8
                 .NumRefs = 0
                 ReDim .RefValue(.NumRefs)

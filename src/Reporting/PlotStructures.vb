@@ -1130,7 +1130,7 @@ Namespace Reporting
           .Ref.Label.InitNormalText10(1, "")
           .Ref.Label.ApplyLayoutPreset(3)
           .Ref.Label.ApplyLayoutPreset(4)
-          .Ref.Format.Initialize(0)
+          .Ref.Format.SetDefaults(0)
           .Ref.Characters = 8
           .Ref.NumRefs = 0
           ' NumRefs = 0 still allocates one slot, index 0, which the next lines clear.
@@ -1168,7 +1168,7 @@ Namespace Reporting
           .Ref.Label.InitNormalText10(1, "")
           .Ref.Label.ApplyLayoutPreset(4)
           .Ref.Label.ApplyLayoutPreset(3)
-          .Ref.Format.Initialize(0)
+          .Ref.Format.SetDefaults(0)
           .Ref.Characters = 8
           .Ref.NumRefs = 0
           ReDim .Ref.RefValue(.Ref.NumRefs)
@@ -1791,7 +1791,7 @@ Namespace Reporting
           .TitleOrientation = 0
           .ShowLabels = SwitchType.On
           .Label.InitPlainText8(1, "")
-          .LabelFormat.Initialize(0)
+          .LabelFormat.SetDefaults(0)
           .LabelLocation = 0
           .LabelType = 0
           .LabelNumber = 5
@@ -2128,7 +2128,7 @@ Namespace Reporting
           .Ref.Label.InitPlainText8(1, "")
           .Ref.Label.ApplyLayoutPreset(3)
           .Ref.Label.ApplyLayoutPreset(4)
-          .Ref.Format.Initialize(0)
+          .Ref.Format.SetDefaults(0)
           .Ref.Characters = 8
           .Ref.NumRefs = 0
           ReDim .Ref.RefValue(.Ref.NumRefs)
@@ -2175,7 +2175,7 @@ Namespace Reporting
           .Ref.Label.HortAlign(1) = 0
           .Ref.Label.Rotation(0) = 90
           .Ref.Label.Rotation(1) = 90
-          .Ref.Format.Initialize(0)
+          .Ref.Format.SetDefaults(0)
           .Ref.Characters = 8
           .Ref.NumRefs = 0
           ReDim .Ref.RefValue(.Ref.NumRefs)

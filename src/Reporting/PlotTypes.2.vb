@@ -32,8 +32,8 @@ Namespace Reporting
             ' depend on DiffMean, DiffSD and LmtMultiplier, so those are set first. This gives 1 −
             ' 2·20 = −39 and 1 + 2·20 = 41, each with a ±5 band (LowLimit −44 to −34, UpLimit 36
             ' to 46, DiffMean −4 to 6).
-            If plotIn.SPL.Agr.DataFlag = 0 Then
-                With plotIn.SPL.Agr
+            If plotIn.SPL.Agreement.DataFlag = 0 Then
+                With plotIn.SPL.Agreement
                     .DiffMean = 1.0
                     .DiffSD = 20.0
                     .DiffMeanLCL = .DiffMean - 5.0

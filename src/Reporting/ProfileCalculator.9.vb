@@ -150,7 +150,7 @@ Partial Friend NotInheritable Class ProfileCalculator
          ' _runningIndex and _currentIndex are the same fields used while printing, so the two
          ' routines must not run inside each other.
          For _runningIndex = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
-            If GlobalSettings.CurrentProcDataStorage.IsEnabled(_runningIndex) Then
+            If GlobalSettings.CurrentProcDataStorage.ItemIsActive(_runningIndex) Then
                Select Case _runningIndex
                   Case 1
                      ' Residuals exist only for observed rows; estimate and limits are stored for

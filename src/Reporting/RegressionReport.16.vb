@@ -140,7 +140,7 @@ Partial Friend NotInheritable Class RegressionReport
             If k Mod 1000 = 0 Then ChartHelpers.PollForCancel()
             ' RowUsed maps the loop position to a data row number. Zero or negative means the row
             ' was left out of the fit, and it is skipped without a point.
-            vi = _results.A.RowUsed(k)
+            vi = _results.ArrayData.RowUsed(k)
             If vi > 0 Then
                 RegressionReport4.ComputePrediction(vi, _currentRow, _results)
                 Select Case plotType '

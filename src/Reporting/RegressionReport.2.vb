@@ -50,7 +50,7 @@ Partial Friend NotInheritable Class RegressionReport
             _results.FormError = StringTable.ReadString(922830)
             Exit Sub
         End If
-        ReDim _results.A.Resid(_results.Nobs)
+        ReDim _results.ArrayData.Resid(_results.Nobs)
 
         _sectionStart = 24  'Residual Statistics
 
@@ -74,7 +74,7 @@ Partial Friend NotInheritable Class RegressionReport
         _results.AAPError = 0
         _results.AAPErrorN = 0
         For _cellCount = 1 To _results.Nobs
-            _convergenceSteps = _results.A.RowUsed(_cellCount)
+            _convergenceSteps = _results.ArrayData.RowUsed(_cellCount)
             RegressionReport4.ComputePrediction(_convergenceSteps, _currentRow, _results)
 
             If _cellCount Mod 200 = 0 Then ' Only change Notes every 200 rows computed so as not to slow down the process
@@ -97,7 +97,7 @@ Partial Friend NotInheritable Class RegressionReport
                 If (_results.DfBetasFlag = 1) Then
                     'Saves the DfBeta coefficients generated for this observation
                     For _rowIndex = 0 To _results.NAX
-                        _currentIndex = _results.i(_rowIndex)
+                        _currentIndex = _results.Indices(_rowIndex)
                         If _currentIndex <> 0 Then
                             _matrixData(_cellCount, _currentIndex) = _currentRow.ObservationData.DfBetas(_currentIndex)
                         Else
@@ -150,13 +150,13 @@ Partial Friend NotInheritable Class RegressionReport
                     _results.NumNoMissResid = _results.NumNoMissResid + 1  'keep track of no missing values
                     ' Non-missing residuals are packed from index 1. The array is trimmed to this
                     ' count before the normality tests.
-                    _results.A.Resid(_results.NumNoMissResid) = _currentRow.ObservationData.CDX
+                    _results.ArrayData.Resid(_results.NumNoMissResid) = _currentRow.ObservationData.CDX
                 End If
             Else
                 If _results.DfBetasFlag = 1 Then
                     For _rowIndex = 1 To _results.NAX1
 
-                        _currentIndex = _results.i(_rowIndex)
+                        _currentIndex = _results.Indices(_rowIndex)
                         ' The sentinel marks this row's DfBetas as missing.
                         _matrixData(_cellCount, _currentIndex) = -1.7E+308
                     Next _rowIndex
@@ -165,7 +165,7 @@ Partial Friend NotInheritable Class RegressionReport
 
             If GlobalSettings.CurrentProcDataStorage.Active Then
                 For _currentIndex = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
-                    If GlobalSettings.CurrentProcDataStorage.IsEnabled(_currentIndex) Then
+                    If GlobalSettings.CurrentProcDataStorage.ItemIsActive(_currentIndex) Then
                         Select Case _currentIndex
 
                             Case 1 ' YHat
@@ -223,7 +223,7 @@ Partial Friend NotInheritable Class RegressionReport
                                     ' Subtracting NoInt makes the first stored column 0 whether or
                                     ' not NoInt is set.
                                     For _gridSize = _results.Mdl.NoInt To _results.NAX
-                                        _modelIndex = _results.i(_gridSize)
+                                        _modelIndex = _results.Indices(_gridSize)
                                         ProcDataHelpers.StoreDouble(_currentRow.ObservationData.DfBetas(_modelIndex), _convergenceSteps, _currentIndex, _gridSize - _results.Mdl.NoInt)
                                     Next
                                 End If
@@ -232,7 +232,7 @@ Partial Friend NotInheritable Class RegressionReport
 
                             Case 19
                                 For _gridSize = 1 To _results.NAX
-                                    _modelIndex = _results.i(_gridSize)
+                                    _modelIndex = _results.Indices(_gridSize)
                                     ProcDataHelpers.StoreDouble(_currentRow.Observations.Xd(_modelIndex), _convergenceSteps, _currentIndex, _gridSize - 1)
                                 Next
                         End Select
@@ -242,17 +242,17 @@ Partial Friend NotInheritable Class RegressionReport
         Next _cellCount
 
         If (GlobalSettings.CurrentProcDataStorage.Active) Then
-            If (GlobalSettings.CurrentProcDataStorage.IsEnabled(17) Or GlobalSettings.CurrentProcDataStorage.IsEnabled(18)) Then
+            If (GlobalSettings.CurrentProcDataStorage.ItemIsActive(17) Or GlobalSettings.CurrentProcDataStorage.ItemIsActive(18)) Then
                 ' XXI is built only when item 17 or 18 is enabled, after all rows are done.
                 Call RegressionCalculations.BuildXxInverse(_results)  'creates matrix Mat.XXI
-                If GlobalSettings.CurrentProcDataStorage.IsEnabled(17) Then
+                If GlobalSettings.CurrentProcDataStorage.ItemIsActive(17) Then
                     For _currentIndex = 1 To _results.NAX + Math.Abs(_results.Mdl.Intercept)
                         For _modelIndex = 1 To _results.NAX + Math.Abs(_results.Mdl.Intercept)
                             ProcDataHelpers.StoreDouble(_results.Mat.PredictorInverse(_currentIndex, _modelIndex), _modelIndex, 17, _currentIndex - 1)
                         Next
                     Next
                 End If
-                If GlobalSettings.CurrentProcDataStorage.IsEnabled(18) Then
+                If GlobalSettings.CurrentProcDataStorage.ItemIsActive(18) Then
                     For _currentIndex = 1 To _results.NAX + Math.Abs(_results.Mdl.Intercept)
                         For _modelIndex = 1 To _results.NAX + Math.Abs(_results.Mdl.Intercept)
                             ' A negative MSE writes the sentinel instead of a covariance.
@@ -291,16 +291,16 @@ Partial Friend NotInheritable Class RegressionReport
 '----- Computes the Shapiro-Wilkes test for Normality -----
         If (_results.NumNoMissResid > 0) Then
             ' Trimming must come before sorting and the tests, which read the whole array.
-            ReDim Preserve _results.A.Resid(_results.NumNoMissResid)
-            Call MultiGroupAnalysis.ComputeSeriesSums((_results.NumNoMissResid), _results.A.Resid, 0.0#, _results.Ntd.MaxMoments, _results.Mat.SsResid, _results.Mat.MuResid, _panel)
+            ReDim Preserve _results.ArrayData.Resid(_results.NumNoMissResid)
+            Call MultiGroupAnalysis.ComputeSeriesSums((_results.NumNoMissResid), _results.ArrayData.Resid, 0.0#, _results.Ntd.MaxMoments, _results.Mat.SsResid, _results.Mat.MuResid, _panel)
 
 
             Call CriticalValueTable.ComputeMomentTests((_results.NumNoMissResid), _results.Mat.SsResid, _results.Mat.MuResid, _results.Ntd)
             ' Shapiro-Wilk and Anderson-Darling need ascending order. The sort is in place, so row
             ' order in A.Resid is lost after this.
-            Call ArraySorter.SortLeadingDoubles(_results.NumNoMissResid, _results.A.Resid)
-            Call ShapiroWilk.ComputeShapiroWilk((_results.NumNoMissResid), _results.A.Resid, _results.SWilk, _results.SWilkProb, _seriesCount)
-            Call ShapiroWilk.ComputeAndersonDarling((_results.NumNoMissResid), _results.A.Resid, 2, _results.AD, _results.ADProb, _seriesCount)
+            Call ArraySorter.SortLeadingDoubles(_results.NumNoMissResid, _results.ArrayData.Resid)
+            Call ShapiroWilk.ComputeShapiroWilk((_results.NumNoMissResid), _results.ArrayData.Resid, _results.SWilk, _results.SWilkProb, _seriesCount)
+            Call ShapiroWilk.ComputeAndersonDarling((_results.NumNoMissResid), _results.ArrayData.Resid, 2, _results.AD, _results.ADProb, _seriesCount)
 
             Call ChartHelpers.PollForCancel()
         End If

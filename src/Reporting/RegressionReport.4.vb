@@ -58,7 +58,7 @@ Namespace Reporting
                     End With
                 End If
                 ' The row number from RowUsed can be negative; it is printed through Math.Abs.
-                _convergenceSteps = _results.A.RowUsed(_cellCount)
+                _convergenceSteps = _results.ArrayData.RowUsed(_cellCount)
                 RegressionReport4.ComputePrediction(_convergenceSteps, _currentRow, _results)
 
                 ' A fresh array per row keeps earlier values from carrying over, since kind 3

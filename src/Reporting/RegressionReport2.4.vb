@@ -106,7 +106,7 @@ Partial Friend NotInheritable Class RegressionReport2
 
 			If (GlobalSettings.CurrentProcDataStorage.Active) Then
 				For _rowIndex = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
-					If (GlobalSettings.CurrentProcDataStorage.IsEnabled(_rowIndex)) Then
+					If (GlobalSettings.CurrentProcDataStorage.ItemIsActive(_rowIndex)) Then
 						Select Case _rowIndex
 							' Loess needs _rankedY and _scoresBuffer filled for every row, so it
 							' runs after this loop.
@@ -171,7 +171,7 @@ Partial Friend NotInheritable Class RegressionReport2
 			End If
 		Next _stepCount
 
-		If (GlobalSettings.CurrentProcDataStorage.IsEnabled(24)) Then
+		If (GlobalSettings.CurrentProcDataStorage.ItemIsActive(24)) Then
 
 			_regression.Loess.N = CInt(_regression.SampleCount)
 			' Span = floor(Frac*N)+1, limited to the range 3 to N. For example, Frac 0.5 with N =

@@ -158,7 +158,7 @@ Partial Friend NotInheritable Class RegressionReport5
 			End If
 			If GlobalSettings.CurrentProcDataStorage.Active Then
 				For RowIndex = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
-					If GlobalSettings.CurrentProcDataStorage.IsEnabled(RowIndex) Then
+					If GlobalSettings.CurrentProcDataStorage.ItemIsActive(RowIndex) Then
 
 						Select Case RowIndex
 							Case Is = 1

@@ -75,7 +75,7 @@ Namespace Reporting
           StyleMapper.AppendLine(_panel.RichTextBox_Notes, StringTable.ReadString(1266037) & SectionMode & StringTable.ReadString(1266084) & _columnIndex & StringTable.ReadString(278327) & _model.Nobs)
         End If
 
-        _printCopies = _model.A.RowUsed(_columnIndex)
+        _printCopies = _model.ArrayData.RowUsed(_columnIndex)
         RegressionReport4.ComputePrediction(_printCopies, _currentObservation, _model)
         ' A fresh eight-slot array is made for each row. Slot 0 is never used, and slots not
         ' filled in stay Nothing.

@@ -127,7 +127,7 @@ Partial Friend NotInheritable Class RegressionReport6
         For Row = 1 To SpInParms.NumRows
             ' Polls for cancel every 1000 rows so long data sets stay interruptible.
             If Row Mod 1000 = 0 Then ChartHelpers.PollForCancel()
-            Col = _model.A.RowUsed(Row)
+            Col = _model.ArrayData.RowUsed(Row)
             ' Rows with a RowUsed entry of 0 are skipped; the point label shows the positive
             ' entry.
             If Col > 0 Then

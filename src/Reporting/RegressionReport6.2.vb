@@ -40,7 +40,7 @@ Partial Friend NotInheritable Class RegressionReport6
 		If _model.Nobs > 0 Then
 			' Resid is 1-based and sized for every row, but only non-missing residuals are packed
 			' into it. It is trimmed to that count before the normality tests.
-			ReDim _model.A.Resid(_model.Nobs)
+			ReDim _model.ArrayData.Resid(_model.Nobs)
 		Else
 			_model.FormError = StringTable.ReadString(922830)
 			Exit Sub
@@ -60,7 +60,7 @@ Partial Friend NotInheritable Class RegressionReport6
 		_model.AAPError = 0.0#
 		_model.AAPErrorN = 0.0#
 		For _decimalPlaces = 1 To _model.Nobs
-			_dashStyle = _model.A.RowUsed(_decimalPlaces)
+			_dashStyle = _model.ArrayData.RowUsed(_decimalPlaces)
 			RegressionReport4.ComputePrediction(_dashStyle, _observation, _model)
 			' Every 200 rows, check for cancellation and report progress.
 			If _decimalPlaces Mod 200 = 0 Then
@@ -76,7 +76,7 @@ Partial Friend NotInheritable Class RegressionReport6
 			If _observation.Res2 <> -1.7E+308 Then
 				If _model.DfBetasFlag = 1 Then
 					For _blockIndex = 0 To _model.NAX
-						_rowIndex = _model.i(_blockIndex)
+						_rowIndex = _model.Indices(_blockIndex)
 						If _rowIndex <> 0 Then
 							_gridValues(_decimalPlaces, _rowIndex) = _observation.Stat.Xty_PartRetro(_rowIndex)
 						Else
@@ -122,19 +122,19 @@ Partial Friend NotInheritable Class RegressionReport6
 				End If
 				If _observation.Stat.Resid <> -1.7E+308 Then
 					_model.NumNoMissResid = _model.NumNoMissResid + 1
-					_model.A.Resid(_model.NumNoMissResid) = _observation.Stat.Resid
+					_model.ArrayData.Resid(_model.NumNoMissResid) = _observation.Stat.Resid
 				End If
 
 			ElseIf _model.DfBetasFlag = 1 Then
 				For _blockIndex = 1 To _model.NAX1
-					_rowIndex = _model.i(_blockIndex)
+					_rowIndex = _model.Indices(_blockIndex)
 					_gridValues(_decimalPlaces, _rowIndex) = -1.7E+308
 				Next
 			End If
 
 			If GlobalSettings.CurrentProcDataStorage.Active Then
 				For _rowIndex = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
-					If GlobalSettings.CurrentProcDataStorage.IsEnabled(_rowIndex) Then
+					If GlobalSettings.CurrentProcDataStorage.ItemIsActive(_rowIndex) Then
 						Select Case _rowIndex
 							Case 1
 								ProcDataHelpers.StoreDouble(_observation.Stat.Yvalue, _dashStyle, _rowIndex, 0)
@@ -171,13 +171,13 @@ Partial Friend NotInheritable Class RegressionReport6
 							Case 16
 								If _dashStyle > 0 Then
 									For RowIndex = _model.Mdl.NoInt To _model.NAX
-										DataIndex = _model.i(RowIndex)
+										DataIndex = _model.Indices(RowIndex)
 										ProcDataHelpers.StoreDouble(_observation.Stat.Xty_PartRetro(DataIndex), _dashStyle, _rowIndex, RowIndex - _model.Mdl.NoInt)
 									Next
 								End If
 							Case 19
 								For RowIndex = 1 To _model.NAX
-									DataIndex = _model.i(RowIndex)
+									DataIndex = _model.Indices(RowIndex)
 									ProcDataHelpers.StoreDouble(_observation.Predictors.Xd(DataIndex), _dashStyle, _rowIndex, RowIndex - 1)
 								Next
 						End Select
@@ -188,16 +188,16 @@ Partial Friend NotInheritable Class RegressionReport6
 		Next
 
 		If GlobalSettings.CurrentProcDataStorage.Active Then
-			If GlobalSettings.CurrentProcDataStorage.IsEnabled(17) Or GlobalSettings.CurrentProcDataStorage.IsEnabled(18) Then
+			If GlobalSettings.CurrentProcDataStorage.ItemIsActive(17) Or GlobalSettings.CurrentProcDataStorage.ItemIsActive(18) Then
 				RegressionCalculations.BuildXxInverse(_model)
-				If GlobalSettings.CurrentProcDataStorage.IsEnabled(17) Then
+				If GlobalSettings.CurrentProcDataStorage.ItemIsActive(17) Then
 					For _rowIndex = 1 To _model.NAX + Math.Abs(_model.Mdl.Intercept)
 						For DataIndex = 1 To _model.NAX + Math.Abs(_model.Mdl.Intercept)
 							ProcDataHelpers.StoreDouble(_model.Mat.PredictorInverse(_rowIndex, DataIndex), DataIndex, 17, _rowIndex - 1)
 						Next
 					Next
 				End If
-				If GlobalSettings.CurrentProcDataStorage.IsEnabled(18) Then
+				If GlobalSettings.CurrentProcDataStorage.ItemIsActive(18) Then
 					For _rowIndex = 1 To _model.NAX + Math.Abs(_model.Mdl.Intercept)
 						For DataIndex = 1 To _model.NAX + Math.Abs(_model.Mdl.Intercept)
 							' A negative MSE writes the missing marker instead of a scaled
@@ -235,16 +235,16 @@ Partial Friend NotInheritable Class RegressionReport6
 
 		'Normality tests on the residuals
 		If _model.NumNoMissResid > 0 Then
-			ReDim Preserve _model.A.Resid(_model.NumNoMissResid)
-			Call MultiGroupAnalysis.ComputeSeriesSums(CDbl(_model.NumNoMissResid), _model.A.Resid, 0.0#, _model.Ntd.MaxMoments, _model.Mat.SsResid, _model.Mat.MuResid, _panel)
+			ReDim Preserve _model.ArrayData.Resid(_model.NumNoMissResid)
+			Call MultiGroupAnalysis.ComputeSeriesSums(CDbl(_model.NumNoMissResid), _model.ArrayData.Resid, 0.0#, _model.Ntd.MaxMoments, _model.Mat.SsResid, _model.Mat.MuResid, _panel)
 
 			Call CriticalValueTable.ComputeMomentTests(CDbl(_model.NumNoMissResid), _model.Mat.SsResid, _model.Mat.MuResid, _model.Ntd)
 
 			' The Shapiro-Wilk and Anderson-Darling calls come after this sort. The moment sums
 			' above are taken first and do not depend on order.
-			Call ArraySorter.SortLeadingDoubles(_model.NumNoMissResid, _model.A.Resid)
-			Call ShapiroWilk.ComputeShapiroWilk(CInt(_model.NumNoMissResid), _model.A.Resid, _model.SWilk, _model.SWilkProb, _rightOffset)
-			Call ShapiroWilk.ComputeAndersonDarling(CInt(_model.NumNoMissResid), _model.A.Resid, 2, _model.AD, _model.ADProb, _rightOffset)
+			Call ArraySorter.SortLeadingDoubles(_model.NumNoMissResid, _model.ArrayData.Resid)
+			Call ShapiroWilk.ComputeShapiroWilk(CInt(_model.NumNoMissResid), _model.ArrayData.Resid, _model.SWilk, _model.SWilkProb, _rightOffset)
+			Call ShapiroWilk.ComputeAndersonDarling(CInt(_model.NumNoMissResid), _model.ArrayData.Resid, 2, _model.AD, _model.ADProb, _rightOffset)
 			ChartHelpers.PollForCancel()
 		End If
 

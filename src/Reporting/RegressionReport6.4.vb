@@ -56,7 +56,7 @@ Partial Friend NotInheritable Class RegressionReport6
                 ChartHelpers.PollForCancel()
                 With _panel : StyleMapper.AppendLine(.RichTextBox_Notes, StringTable.ReadString(1266037) & _chartIndex & StringTable.ReadString(1266084) & _decimalPlaces & StringTable.ReadString(278327) & _model.Nobs) : End With
             End If
-            _dashStyle = _model.A.RowUsed(_decimalPlaces)
+            _dashStyle = _model.ArrayData.RowUsed(_decimalPlaces)
             ' This must run before the row filters below, because they read _observation.
             RegressionReport4.ComputePrediction(_dashStyle, _observation, _model)
             ' A new array is made for every row, so slots a table does not fill stay Nothing

@@ -169,7 +169,7 @@ Namespace Reporting
                     For Index = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
 
 
-                        If GlobalSettings.CurrentProcDataStorage.IsEnabled(Index) Then
+                        If GlobalSettings.CurrentProcDataStorage.ItemIsActive(Index) Then
 
                             Select Case Index
 
@@ -265,7 +265,7 @@ Namespace Reporting
             Next _rowIndex
 
             'Perform Loess operations
-            If GlobalSettings.CurrentProcDataStorage.IsEnabled(24) Then
+            If GlobalSettings.CurrentProcDataStorage.ItemIsActive(24) Then
 
                 _linReg.Loess.N = _linReg.SampleCount
 

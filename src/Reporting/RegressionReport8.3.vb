@@ -254,7 +254,7 @@ Partial Friend NotInheritable Class RegressionReport8
 
 				For ms3 = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
 
-					If GlobalSettings.CurrentProcDataStorage.IsEnabled(ms3) Then
+					If GlobalSettings.CurrentProcDataStorage.ItemIsActive(ms3) Then
 
 						Select Case ms3
 							Case 1
@@ -358,12 +358,12 @@ Partial Friend NotInheritable Class RegressionReport8
 		' holds XXI and item 18 holds XXI times MSE, with Ms14 as row and ms13 - 1 as column.
 		If GlobalSettings.CurrentProcDataStorage.Active Then
 
-			If GlobalSettings.CurrentProcDataStorage.IsEnabled(17) Or GlobalSettings.CurrentProcDataStorage.IsEnabled(18) Then
+			If GlobalSettings.CurrentProcDataStorage.ItemIsActive(17) Or GlobalSettings.CurrentProcDataStorage.ItemIsActive(18) Then
 
 				' Get covariance matrix or estimate matrix
 				Call RegressionCalculations.BuildXxInverse(MyModel)
 
-				If GlobalSettings.CurrentProcDataStorage.IsEnabled(17) Then
+				If GlobalSettings.CurrentProcDataStorage.ItemIsActive(17) Then
 
 					For ms13 = 1 To MyModel.NAX + Math.Abs(MyModel.Mdl.Intercept)
 
@@ -377,7 +377,7 @@ Partial Friend NotInheritable Class RegressionReport8
 
 				End If
 
-				If GlobalSettings.CurrentProcDataStorage.IsEnabled(18) Then
+				If GlobalSettings.CurrentProcDataStorage.ItemIsActive(18) Then
 
 					For ms13 = 1 To MyModel.NAX + Math.Abs(MyModel.Mdl.Intercept)
 

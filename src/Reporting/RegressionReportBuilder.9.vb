@@ -89,7 +89,7 @@ Partial Friend NotInheritable Class RegressionReportBuilder
                 ' Only storage items 1, 2, 4, 5, 7 and 8 are written. Values are keyed by the
                 ' used-row number, not the loop index.
                 For _currentIndex = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
-                    If GlobalSettings.CurrentProcDataStorage.IsEnabled(_currentIndex) Then
+                    If GlobalSettings.CurrentProcDataStorage.ItemIsActive(_currentIndex) Then
                         Select Case _currentIndex
                             Case 1
                                 ProcDataHelpers.StoreDouble(_currentStat.Curve.Predicted, _currentRowUsed, _currentIndex, 0)

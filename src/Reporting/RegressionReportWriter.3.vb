@@ -48,7 +48,7 @@ Namespace Reporting
 
             ' With no rows the step stops with an error before any per-row arrays are sized.
             If _modelResult.Nobs > 0 Then
-                ReDim _modelResult.A.Resid(_modelResult.Nobs)
+                ReDim _modelResult.ArrayData.Resid(_modelResult.Nobs)
             Else
                 _modelResult.FormError = StringTable.ReadString(922830)
                 Return
@@ -71,7 +71,7 @@ Namespace Reporting
             _modelResult.AAPError = 0.0#
             _modelResult.AAPErrorN = 0.0#
             For _rowIndex = 1 To _modelResult.Nobs
-                _bootstrapCount = _modelResult.A.RowUsed(_rowIndex)
+                _bootstrapCount = _modelResult.ArrayData.RowUsed(_rowIndex)
                 RegressionReport4.ComputePrediction(_bootstrapCount, _currentRow, _modelResult)
 
                 ' Every 200 rows, check for cancellation and report progress.
@@ -99,7 +99,7 @@ Namespace Reporting
                     If _modelResult.DfBetasFlag = 1 Then
 
                         For _alphaIndex = 0 To _modelResult.NAX
-                            _termNumber = _modelResult.i(_alphaIndex)
+                            _termNumber = _modelResult.Indices(_alphaIndex)
                             If _termNumber <> 0 Then
                                 _matrixValues(_rowIndex, _termNumber) = _currentRow.AM.Beta(_termNumber)
 
@@ -166,14 +166,14 @@ Namespace Reporting
                         _modelResult.NumNoMissResid = _modelResult.NumNoMissResid + 1
                         ' Resid is a 1-based list of non-missing residuals only. Its count, not
                         ' Nobs, gives the used length.
-                        _modelResult.A.Resid(_modelResult.NumNoMissResid) = _currentRow.AM.ResidE
+                        _modelResult.ArrayData.Resid(_modelResult.NumNoMissResid) = _currentRow.AM.ResidE
 
                     End If
 
                 Else
                     If _modelResult.DfBetasFlag = 1 Then
                         For _alphaIndex = 1 To _modelResult.NAX1
-                            _termNumber = _modelResult.i(_alphaIndex)
+                            _termNumber = _modelResult.Indices(_alphaIndex)
                             _matrixValues(_rowIndex, _termNumber) = -1.7E+308
                         Next
                     End If
@@ -203,7 +203,7 @@ Namespace Reporting
                                     ProcDataHelpers.WriteDoubleCell(_currentRow.Influence, _bootstrapCount, _modelResult.S.SV(_termNumber).FCol)
                                 Case 16
                                     For _columnIndex2 = _modelResult.Mdl.NoInt To _modelResult.NAX
-                                        _mappedIndex = _modelResult.i(_columnIndex2)
+                                        _mappedIndex = _modelResult.Indices(_columnIndex2)
 
                                         ' The column offset subtracts NoInt, so the first term
                                         ' written always lands at FCol.
@@ -213,7 +213,7 @@ Namespace Reporting
                                 Case 19
 
                                     For _columnIndex2 = 1 To _modelResult.NAX
-                                        _mappedIndex = _modelResult.i(_columnIndex2)
+                                        _mappedIndex = _modelResult.Indices(_columnIndex2)
                                         ProcDataHelpers.WriteDoubleCell(_currentRow.Observations.Xd(_mappedIndex), _bootstrapCount, _modelResult.S.SV(_termNumber).FCol + _columnIndex2 - 1)
                                     Next
                                 Case Else
@@ -293,14 +293,14 @@ Namespace Reporting
 
                 ' Trim to the non-missing count before the moment tests. The sort must come before
                 ' Shapiro-Wilk and Anderson-Darling, which read the residuals in order.
-                ReDim Preserve _modelResult.A.Resid(_modelResult.NumNoMissResid)
+                ReDim Preserve _modelResult.ArrayData.Resid(_modelResult.NumNoMissResid)
                 LargeR = _modelResult.NumNoMissResid
-                MultiGroupAnalysis.ComputeSeriesSums(LargeR, _modelResult.A.Resid, 0.0#, _modelResult.Ntd.MaxMoments, _modelResult.Mat.SsResid, _modelResult.Mat.MuResid, _panel)
+                MultiGroupAnalysis.ComputeSeriesSums(LargeR, _modelResult.ArrayData.Resid, 0.0#, _modelResult.Ntd.MaxMoments, _modelResult.Mat.SsResid, _modelResult.Mat.MuResid, _panel)
 
                 CriticalValueTable.ComputeMomentTests(CDbl(_modelResult.NumNoMissResid), _modelResult.Mat.SsResid, _modelResult.Mat.MuResid, _modelResult.Ntd)
-                ArraySorter.SortLeadingDoubles(_modelResult.NumNoMissResid, _modelResult.A.Resid)
-                ShapiroWilk.ShapiroWilks((_modelResult.NumNoMissResid), _modelResult.A.Resid, _modelResult.SWilk, _modelResult.SWilkProb, _iterationCount)
-                ShapiroWilk.AndersonDarling((_modelResult.NumNoMissResid), _modelResult.A.Resid, 2, _modelResult.AD, _modelResult.ADProb, _iterationCount)
+                ArraySorter.SortLeadingDoubles(_modelResult.NumNoMissResid, _modelResult.ArrayData.Resid)
+                ShapiroWilk.ShapiroWilks((_modelResult.NumNoMissResid), _modelResult.ArrayData.Resid, _modelResult.SWilk, _modelResult.SWilkProb, _iterationCount)
+                ShapiroWilk.AndersonDarling((_modelResult.NumNoMissResid), _modelResult.ArrayData.Resid, 2, _modelResult.AD, _modelResult.ADProb, _iterationCount)
                 ChartHelpers.PollForCancel()
             End If
 

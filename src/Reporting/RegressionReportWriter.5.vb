@@ -50,7 +50,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
             End If
             ' RowUsed maps the loop index to the row number, which is shown through Math.Abs
             ' because it can be negative.
-            _bootstrapCount = _modelResult.A.RowUsed(_rowIndex)
+            _bootstrapCount = _modelResult.ArrayData.RowUsed(_rowIndex)
             RegressionReport4.ComputePrediction(_bootstrapCount, _currentRow, _modelResult)
             ' A fresh array for each row keeps cells skipped below (5 and 6) empty instead of
             ' repeating the previous row's values. Index 0 is never used.

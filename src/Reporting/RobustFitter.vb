@@ -64,7 +64,7 @@ Module RobustFitter
         ReDim IsUsed(Dim1.NumRows.Total)
         Dim RowNo As Integer
         For S1 = 1 To Dim1.NumRows.Used
-            RowNo = Dim1.A.Row(S1) 'find cth observation
+            RowNo = Dim1.ArrayData.Row(S1) 'find cth observation
             If S1 Mod 100 = 0 Then
                 ChartHelpers.PollForCancel()
                 StyleMapper.AppendLine(Space1.RichTextBox_Notes, StringTable.ReadString(570508) & RowNo)
@@ -139,7 +139,7 @@ Module RobustFitter
         ' E.g. Lambda 1.015, MAD 2 and A 0.8 give RK of about 2.54.
         RK = Dim1.Rob.Lambda * Dim1.Rob.MAD(PreviousIter) / Dim1.Rob.A
         For S1 = 1 To Dim1.NumRows.Used
-            RowNo = Dim1.A.Row(S1) 'find cth observation
+            RowNo = Dim1.ArrayData.Row(S1) 'find cth observation
             If IsUsed(RowNo) = 1 Then
                 If S1 Mod 100 = 0 Then
                     ChartHelpers.PollForCancel()
@@ -160,7 +160,7 @@ Module RobustFitter
                 Dim1.SumWeights += Wi
 
                 For Var1 = 1 To Dim1.NAX1 'variable 1 in model row
-                    Mn = Dim1.i(Var1) 'sequential index
+                    Mn = Dim1.Indices(Var1) 'sequential index
                     Xd2 = ObsRec.Xd(Mn) 'sequential index
                     If Xd2 < Dim1.Mat.MinHold(Mn) Then Dim1.Mat.MinHold(Mn) = Xd2
                     If Xd2 > Dim1.Mat.MaxHold(Mn) Then Dim1.Mat.MaxHold(Mn) = Xd2
@@ -174,7 +174,7 @@ Module RobustFitter
                         ' updated for this row, so each product uses the means from before this
                         ' row.
                         For Var2 = Var1 To Dim1.NAX1 'seq inx
-                            Mn2 = Dim1.i(Var2)
+                            Mn2 = Dim1.Indices(Var2)
                             Dim A, B As Integer
                             A = Dim1.IR(Mn2, Mn)
                             B = Dim1.IC(Mn2, Mn)

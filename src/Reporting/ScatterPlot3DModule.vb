@@ -834,7 +834,7 @@ Module ScatterPlot3DModule
             .Ref.MinRefPtStr = ""
             .Ref.Label.InitPlainText9(1, "")
             .Ref.Label.SetJustifiedLayout(ChartBuilder.LabelTarget.Rank5, ChartBuilder.Switch.Active, _Justification.Right, _Justification.Center)
-            .Ref.Format.Reset(0)
+            .Ref.Format.SetDefaults(0)
             .Ref.Characters = 8
             .Ref.NumRefs = 0
             ' NumRefs 0 still leaves one element at index 0, so RefValue and RefLab are never
@@ -868,7 +868,7 @@ Module ScatterPlot3DModule
             .Ref.MinRefPtStr = ""
             .Ref.Label.InitPlainText9(1, "")
             .Ref.Label.SetJustifiedLayout(ChartBuilder.LabelTarget.Rank4, ChartBuilder.Switch.Active, _Justification.Right, _Justification.Center)
-            .Ref.Format.Reset(0)
+            .Ref.Format.SetDefaults(0)
             .Ref.Characters = 8
             .Ref.NumRefs = 0
             ReDim .Ref.RefValue(.Ref.NumRefs)
@@ -898,7 +898,7 @@ Module ScatterPlot3DModule
             .Ref.MinRefPtStr = ""
             .Ref.Label.InitPlainText9(1, "")
             .Ref.Label.SetJustifiedLayout(ChartBuilder.LabelTarget.Rank6, ChartBuilder.Switch.Active, _Justification.Right, _Justification.Center)
-            .Ref.Format.Reset(0)
+            .Ref.Format.SetDefaults(0)
             .Ref.Characters = 8
             .Ref.NumRefs = 0
             ReDim .Ref.RefValue(.Ref.NumRefs)

@@ -57,10 +57,10 @@ Partial Friend NotInheritable Class ScatterPlotReport
                 End If
                 ' Slot 1 receives the predicted value and slot 2 the residual. The residual is
                 ' stored even when it is still the sentinel.
-                If GlobalSettings.CurrentProcDataStorage.IsEnabled(1) Then
+                If GlobalSettings.CurrentProcDataStorage.ItemIsActive(1) Then
                     ProcDataHelpers.StoreDouble(RunningSum, CurrentGroup, 1, 0)
                 End If
-                If GlobalSettings.CurrentProcDataStorage.IsEnabled(2) Then
+                If GlobalSettings.CurrentProcDataStorage.ItemIsActive(2) Then
                     ProcDataHelpers.StoreDouble(ResidualValues(ItemIndex), CurrentGroup, 2, 0)
                 End If
             End If

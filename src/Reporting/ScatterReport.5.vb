@@ -157,10 +157,10 @@ Namespace Reporting
                     End If
                     ' Output slot 1 receives the predicted value and slot 2 the residual, both on
                     ' the source row LabelIndex.
-                    If GlobalSettings.CurrentProcDataStorage.IsEnabled(1) Then
+                    If GlobalSettings.CurrentProcDataStorage.ItemIsActive(1) Then
                         ProcDataHelpers.StoreDouble(PredictedValue, LabelIndex, 1, 0)
                     End If
-                    If GlobalSettings.CurrentProcDataStorage.IsEnabled(2) Then
+                    If GlobalSettings.CurrentProcDataStorage.ItemIsActive(2) Then
                         ProcDataHelpers.StoreDouble(Residuals(ItemCursor), LabelIndex, 2, 0)
                     End If
                 End If

@@ -287,10 +287,10 @@ Partial Friend NotInheritable Class TwoStageRegression
 
 			' Slot 1 receives the predicted value and slot 2 the residual, each written to the
 			' original sheet row.
-			If GlobalSettings.CurrentProcDataStorage.IsEnabled(1) Then
+			If GlobalSettings.CurrentProcDataStorage.ItemIsActive(1) Then
 				ProcDataHelpers.StoreDouble(TValue, CurrentRow, 1, 0)
 			End If
-			If GlobalSettings.CurrentProcDataStorage.IsEnabled(2) Then
+			If GlobalSettings.CurrentProcDataStorage.ItemIsActive(2) Then
 				ProcDataHelpers.StoreDouble(_yColumn(i), CurrentRow, 2, 0)
 			End If
 

@@ -176,7 +176,7 @@ Namespace Reporting
                             ' estimate, lower bound and upper bound. Each one is stored only if it
                             ' is enabled.
                             For itemIndex = 7 To 12
-                                If GlobalSettings.CurrentProcDataStorage.IsEnabled(itemIndex) Then
+                                If GlobalSettings.CurrentProcDataStorage.ItemIsActive(itemIndex) Then
                                     Select Case itemIndex
                                         Case 7
                                             ProcDataHelpers.StoreDouble(Dataset.Predictions(Me.PointIndex) * 100, Me.SeriesIndex, itemIndex, 0)

@@ -96,7 +96,7 @@ Partial Friend NotInheritable Class WeibullReportWriter
                     ' Slots 26, 27 and 28 take FirstValue, SecondValue and Offset, in the order of
                     ' printed columns 2 to 4.
                     For itemIndex = 26 To 28
-                        If GlobalSettings.CurrentProcDataStorage.IsEnabled(itemIndex) Then
+                        If GlobalSettings.CurrentProcDataStorage.ItemIsActive(itemIndex) Then
                             Select Case itemIndex
                                 Case 26 : ProcDataHelpers.StoreDouble(FirstValue, PointCounter, itemIndex, 0)
                                 Case 27 : ProcDataHelpers.StoreDouble(SecondValue, PointCounter, itemIndex, 0)

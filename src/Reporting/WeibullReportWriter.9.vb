@@ -220,7 +220,7 @@ Partial Friend NotInheritable Class WeibullReportWriter
                         ' limit, the upper bound and the lower bound.
                         For L = 1 To 6
 
-                            If ((GlobalSettings.CurrentProcDataStorage.IsEnabled(L))) Then
+                            If ((GlobalSettings.CurrentProcDataStorage.ItemIsActive(L))) Then
 
                                 Select Case L
                                     Case 1

@@ -271,7 +271,7 @@ Namespace Reporting
 					Dim Lci As Double = _firstModelRows(Or1).Zeta - rs.ZAlpha * _firstModelRows(Or1).Omega
 					Dim Uci As Double = _firstModelRows(Or1).Zeta + rs.ZAlpha * _firstModelRows(Or1).Omega
 					For Ov1 As Integer = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
-						If GlobalSettings.CurrentProcDataStorage.IsEnabled(Ov1) Then
+						If GlobalSettings.CurrentProcDataStorage.ItemIsActive(Ov1) Then
 							Select Case Ov1
 								Case 1 : ProcDataHelpers.StoreDouble(_firstModelRows(Or1).Zeta, Or1, Ov1, 0)
 								Case 2
@@ -314,7 +314,7 @@ Namespace Reporting
 					Next Ov1
 				End If
 			Next Or1
-			If GlobalSettings.CurrentProcDataStorage.IsEnabled(10) Then
+			If GlobalSettings.CurrentProcDataStorage.ItemIsActive(10) Then
 				For i As Integer = 0 To rs.Models(0).NumXs + rs.Models(1).NumXs
 					Dim r3 As Integer = i + 1
 					For j As Integer = 0 To rs.Models(0).NumXs + rs.Models(1).NumXs

@@ -87,7 +87,7 @@ Partial Public NotInheritable Class BAPlotFrm
 
             'If this is the first run of the form, then set the subtype = default subtype
             If _plotInType.InString = "" Then
-                _plot.SetDefaultOptions(_plotInType.SpInParms.PlotSubType, _plotInType.SpInParms.Agr)
+                _plot.SetDefaultOptions(_plotInType.SpInParms.PlotSubType, _plotInType.SpInParms.Agreement)
                 _plotInType.InString = _plot.SaveToString()
             End If
 
@@ -114,7 +114,7 @@ Partial Public NotInheritable Class BAPlotFrm
 
             'If this is the first run of the form, then set the subtype = default subtype
             If _plotInType.InString = "" Then
-                _plot.SetDefaultOptions(_plotInType.SpInParms.PlotSubType, _plotInType.SpInParms.Agr)
+                _plot.SetDefaultOptions(_plotInType.SpInParms.PlotSubType, _plotInType.SpInParms.Agreement)
                 _plotInType.InString = _plot.SaveToString()
             End If
 
@@ -127,7 +127,7 @@ Partial Public NotInheritable Class BAPlotFrm
         Else
             ' In this branch defaults are applied every time, and no stored string is loaded.
             _plot.PlotSubType = _plotInType.SpInParms.PlotSubType
-            _plot.SetDefaultOptions(_plotInType.SpInParms.PlotSubType, _plotInType.SpInParms.Agr)
+            _plot.SetDefaultOptions(_plotInType.SpInParms.PlotSubType, _plotInType.SpInParms.Agreement)
             SetDefaultSubtypeText()
             PlotPresets.BuildPlotInput(_plot.Ex, _plotInType)
 

@@ -160,7 +160,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
         ' so the ParseSettings call below reads them.
         If _plotInput.InString = StringTable.ReadString(47331) Then
           Plot.ApplyDefaults( _
-            _plotInput.SPL.PlotSubType, _plotInput.SPL.Agr)
+            _plotInput.SPL.PlotSubType, _plotInput.SPL.Agreement)
           _plotInput.InString = Plot.ToSettingsString()
         End If
 
@@ -196,7 +196,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 
         If _plotInput.InString = StringTable.ReadString(47331) Then
           Plot.ApplyDefaults( _
-            _plotInput.SPL.PlotSubType, _plotInput.SPL.Agr)
+            _plotInput.SPL.PlotSubType, _plotInput.SPL.Agreement)
           _plotInput.InString = Plot.ToSettingsString()
         End If
 
@@ -215,7 +215,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
           CType(_plotInput.SPL.PlotSubType, Enums._PlotSubType)
 
         Plot.ApplyDefaults( _
-          _plotInput.SPL.PlotSubType, _plotInput.SPL.Agr)
+          _plotInput.SPL.PlotSubType, _plotInput.SPL.Agreement)
 
         ApplyPlotSubTypeLayout()
 

@@ -315,7 +315,7 @@ Namespace ZENDEZO
             LH = .Upper + SSm.ZAlpha * .Upper * StErr
 
             For J = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
-              If GlobalSettings.CurrentProcDataStorage.IsEnabled(J) Then
+              If GlobalSettings.CurrentProcDataStorage.ItemIsActive(J) Then
                 Select Case J
                   Case 1
                     ProcDataHelpers.StoreDouble(.Upper, I, J, 0)
@@ -363,7 +363,7 @@ Namespace ZENDEZO
       Next
 
       'Covariance Matrix
-      If GlobalSettings.CurrentProcDataStorage.IsEnabled(9) Then
+      If GlobalSettings.CurrentProcDataStorage.ItemIsActive(9) Then
         ' The full NumXs by NumXs inverse Hessian is written as item 9, one row per X.
         For K = 1 To SSm.Mdl.NumXs
           For N = 1 To SSm.Mdl.NumXs

@@ -15,7 +15,7 @@ Partial Public NotInheritable Class MichaelisMenten
             Row = XRow
             CurveModels.ComputePrediction(XRow, _fit, _groups(G), PredValues)
             For Col = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
-                If GlobalSettings.CurrentProcDataStorage.IsEnabled(Col) = True Then
+                If GlobalSettings.CurrentProcDataStorage.ItemIsActive(Col) = True Then
                     Select Case Col
                         Case 1
                             ' D(Row).Row maps the observation to its dataset row. Only items 1 to

@@ -109,7 +109,7 @@ Partial Public NotInheritable Class PanelFrm
                     GlobalSettings.DefaultOptions.Reset()
                     ' Emptied so the undo step after a successful run only finds data recorded
                     ' during this call. Cleanup empties it again.
-                    GlobalSettings.CurrentProcDataStorage.Clear()
+                    GlobalSettings.CurrentProcDataStorage.ResetProcDataStorage()
 
                     ' Grouping is applied once per call, before the RepeatProcedure label. The
                     ' group loop itself only advances GroupIndex.
@@ -1130,7 +1130,7 @@ RepeatProcedure:
                 ' Cleanup runs whenever the guard and the label prompt let the call through, even
                 ' when the dispatch block was skipped. IsNormalityTested and IsPaired keep the
                 ' values the run ended with. They are set again at the start of the next run.
-                GlobalSettings.CurrentProcDataStorage.Clear()
+                GlobalSettings.CurrentProcDataStorage.ResetProcDataStorage()
                 GlobalSettings.ChartScale = _scaleFactor
                 GlobalSettings.IsPValueShown = False
                 GlobalSettings.IsProbabilityCalculated = False

@@ -129,7 +129,7 @@ Partial Public NotInheritable Class PrincipalComponentReport
             Return
         End If
 
-        If Reporting.GlobalSettings.CurrentProcDataStorage.IsEnabled(1) Then
+        If Reporting.GlobalSettings.CurrentProcDataStorage.ItemIsActive(1) Then
             For PlotIndex = 1 To Options.Order
                 ' Records whose Batch is ±1 get no scores.
                 If Math.Abs(RecordArray(PlotIndex).Batch) <> 1 Then
@@ -150,7 +150,7 @@ Partial Public NotInheritable Class PrincipalComponentReport
         End If
 
         ' Slot 2 receives the full Index × Index matrix, not just the retained columns.
-        If Reporting.GlobalSettings.CurrentProcDataStorage.IsEnabled(2) Then
+        If Reporting.GlobalSettings.CurrentProcDataStorage.ItemIsActive(2) Then
             For PlotIndex = 1 To Options.Index
                 For ColumnIndex = 1 To Options.Index
                     Reporting.ProcDataHelpers.StoreDouble(ValueMatrix(PlotIndex, ColumnIndex), PlotIndex, 2, ColumnIndex - 1)

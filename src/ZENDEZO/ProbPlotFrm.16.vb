@@ -25,8 +25,8 @@ Partial Public NotInheritable Class ProbPlotFrm
         ' Subtypes 20 and up take the distribution and shape parameter from the input settings,
         ' overriding the plot's own.
         If PPL.ProbPlotSubType >= 20 Then
-            PPL.ProbParams.Distribution = PPL1.SPL.ProbParams.Distribution
-            PPL.ProbParams.ShapeParm = PPL1.SPL.ProbParams.ShapeParm
+            PPL.ProbParams.Distribution = PPL1.SPL.ProbPlotParms.Distribution
+            PPL.ProbParams.ShapeParm = PPL1.SPL.ProbPlotParms.ShapeParm
         End If
 
         Dim Worker As BackgroundWorker

@@ -275,7 +275,7 @@ Partial Public NotInheritable Class ZIPcode
             LLimit = FirstGroupRecords(i).Zeta + Reg.ZAlpha * FirstGroupRecords(i).Omega
 
             For j = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
-               If GlobalSettings.CurrentProcDataStorage.IsEnabled(j) Then
+               If GlobalSettings.CurrentProcDataStorage.ItemIsActive(j) Then
                   Select Case j
                      Case 1
                         Call ProcDataHelpers.StoreDouble(FirstGroupRecords(i).Zeta, i, j, 0)
@@ -322,7 +322,7 @@ Partial Public NotInheritable Class ZIPcode
          End If
       Next i
 
-      If GlobalSettings.CurrentProcDataStorage.IsEnabled(10) Then
+      If GlobalSettings.CurrentProcDataStorage.ItemIsActive(10) Then
          'Store the parameter estimates estimated variance-covariance matrix
          For i = 1 To Reg.Mdl(0).NumXs + Reg.Mdl(1).NumXs
             For j = 1 To Reg.Mdl(0).NumXs + Reg.Mdl(1).NumXs
