@@ -66,19 +66,19 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
                 CheckBoxNC8.Checked = GlobalSettings.IsPrinting
                 CheckBoxNC8.Text = GlobalSettings.LocalizedTextTwo
                 CheckBoxNC8 = Nothing
-                InputModel.SPL.MetaFileName = ""
+                InputModel.PlotParams.MetaFileName = ""
                 ' When InString matches this table entry, the subtype defaults are written back
                 ' into InString. LoadFromString then always receives serialized plot state.
                 If InputModel.InString = StringTable.ReadString(47331) Then
-                    SurfacePlot.ResetDefaults(InputModel.SPL.PlotSubType)
+                    SurfacePlot.ResetDefaults(InputModel.PlotParams.PlotSubType)
                     InputModel.InString = SurfacePlot.Serialize()
                 End If
-                SurfacePlot.PlotSubType = InputModel.SPL.PlotSubType
+                SurfacePlot.PlotSubType = InputModel.PlotParams.PlotSubType
                 ApplyPlotSubTypeSettings()
                 SurfacePlot.LoadFromString(InputModel.InString)
                 ' Init type 2 loads saved state only. Types 1 and others generate random data
                 ' after the plot settings are in place.
-                SurfacePlotBuilder.GenerateRandomData(SurfacePlot.Ex, InputModel)
+                SurfacePlotBuilder.GenerateRandomData(SurfacePlot.ContourLimits, InputModel)
                 OrangeButtonG.Visible = True
                 GetButton102.Text = StringTable.ReadString(76433)
             Case 2
@@ -89,12 +89,12 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
                 CheckBoxNC8 = Nothing
                 ' Init types 1 and 2 clear the image file name. Other init types keep the earlier
                 ' name, which the close handler may then delete.
-                InputModel.SPL.MetaFileName = ""
-                SurfacePlot.PlotSubType = InputModel.SPL.PlotSubType
+                InputModel.PlotParams.MetaFileName = ""
+                SurfacePlot.PlotSubType = InputModel.PlotParams.PlotSubType
                 ' This is the same default substitution as in case 1, so LoadFromString gets
                 ' serialized state here too.
                 If InputModel.InString = StringTable.ReadString(47331) Then
-                    SurfacePlot.ResetDefaults(InputModel.SPL.PlotSubType)
+                    SurfacePlot.ResetDefaults(InputModel.PlotParams.PlotSubType)
                     InputModel.InString = SurfacePlot.Serialize()
                 End If
                 ApplyPlotSubTypeSettings()
@@ -102,10 +102,10 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
                 OrangeButtonG.Visible = False
                 GetButton102.Text = StringTable.ReadString(76494)
             Case Else
-                SurfacePlot.PlotSubType = InputModel.SPL.PlotSubType
-                SurfacePlot.ResetDefaults(InputModel.SPL.PlotSubType)
+                SurfacePlot.PlotSubType = InputModel.PlotParams.PlotSubType
+                SurfacePlot.ResetDefaults(InputModel.PlotParams.PlotSubType)
                 ApplyPlotSubTypeSettings()
-                SurfacePlotBuilder.GenerateRandomData(SurfacePlot.Ex, InputModel)
+                SurfacePlotBuilder.GenerateRandomData(SurfacePlot.ContourLimits, InputModel)
                 OrangeButtonG.Visible = True
                 GetButton102.Text = StringTable.ReadString(76433)
         End Select
