@@ -72,15 +72,15 @@ Partial Public NotInheritable Class BarChart3DFrm
                 'FillStripBackground
             Case GetSlot08().Name
                 TempButton = GetSlot08()
-                PlotRenderer3.RenderColorButton(i, TempButton, Chart.FillStrip(0).Area.Fill.SolidColor)
+                PlotRenderer3.RenderColorButton(i, TempButton, Chart.FillStrip(0).FillFormat.Fill.SolidColor)
                 SetSlot08(CType(TempButton, SplitButton))
             Case GetSlot17().Name
                 TempButton = GetSlot17()
-                PlotRenderer3.RenderColorButton(i, TempButton, Chart.FillStrip(1).Area.Fill.SolidColor)
+                PlotRenderer3.RenderColorButton(i, TempButton, Chart.FillStrip(1).FillFormat.Fill.SolidColor)
                 SetSlot17(CType(TempButton, SplitButton))
             Case GetSlot28().Name
                 TempButton = GetSlot28()
-                PlotRenderer3.RenderColorButton(i, TempButton, Chart.FillStrip(2).Area.Fill.SolidColor)
+                PlotRenderer3.RenderColorButton(i, TempButton, Chart.FillStrip(2).FillFormat.Fill.SolidColor)
                 SetSlot28(CType(TempButton, SplitButton))
 
             Case GetSplitButton1().Name
@@ -160,17 +160,17 @@ Partial Public NotInheritable Class BarChart3DFrm
             Case GetSlot08().Name
                 ActiveTopicId = 77
                 TempButton = GetSlot08()
-                PlotRenderer3.EditColor(TempButton, Chart.FillStrip(0).Area.Fill.SolidColor, FormType)
+                PlotRenderer3.EditColor(TempButton, Chart.FillStrip(0).FillFormat.Fill.SolidColor, FormType)
                 SetSlot08(CType(TempButton, SplitButton))
             Case GetSlot17().Name
                 ActiveTopicId = 78
                 TempButton = GetSlot17()
-                PlotRenderer3.EditColor(TempButton, Chart.FillStrip(1).Area.Fill.SolidColor, FormType)
+                PlotRenderer3.EditColor(TempButton, Chart.FillStrip(1).FillFormat.Fill.SolidColor, FormType)
                 SetSlot17(CType(TempButton, SplitButton))
             Case GetSlot28().Name
                 ActiveTopicId = 79
                 TempButton = GetSlot28()
-                PlotRenderer3.EditColor(TempButton, Chart.FillStrip(2).Area.Fill.SolidColor, FormType)
+                PlotRenderer3.EditColor(TempButton, Chart.FillStrip(2).FillFormat.Fill.SolidColor, FormType)
                 SetSlot28(CType(TempButton, SplitButton))
             Case GetSplitButton1().Name
                 ActiveTopicId = 80

@@ -37,9 +37,9 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
             Case SplitButton222.Name : PlotRenderer3.RenderColorButton(Index, SplitButton222, Plot.Wall(4).FillFormat.Fill.SolidColor)
             Case SplitButton38.Name : PlotRenderer3.RenderColorButton(Index, SplitButton38, Plot.Wall(5).FillFormat.Fill.SolidColor)
             Case SplitButton662.Name : PlotRenderer3.RenderColorButton(Index, SplitButton662, Plot.CustomLightColor.SolidColor)
-            Case SplitButton78.Name : PlotRenderer3.RenderColorButton(Index, SplitButton78, Plot.FillStrip(0).Fill.Fill.SolidColor)
-            Case SplitButton100.Name : PlotRenderer3.RenderColorButton(Index, SplitButton100, Plot.FillStrip(1).Fill.Fill.SolidColor)
-            Case SplitButton92.Name : PlotRenderer3.RenderColorButton(Index, SplitButton92, Plot.FillStrip(2).Fill.Fill.SolidColor)
+            Case SplitButton78.Name : PlotRenderer3.RenderColorButton(Index, SplitButton78, Plot.FillStrip(0).FillFormat.Fill.SolidColor)
+            Case SplitButton100.Name : PlotRenderer3.RenderColorButton(Index, SplitButton100, Plot.FillStrip(1).FillFormat.Fill.SolidColor)
+            Case SplitButton92.Name : PlotRenderer3.RenderColorButton(Index, SplitButton92, Plot.FillStrip(2).FillFormat.Fill.SolidColor)
         End Select
         ' Runs even when the sender matches no case, so an unlisted button still redraws.
         RedrawChart(False)
@@ -61,9 +61,9 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
             Case SplitButton222.Name : ActiveItemId = 74 : PlotRenderer3.EditColor(SplitButton222, Plot.Wall(4).FillFormat.Fill.SolidColor, CInt(_formType))
             Case SplitButton38.Name : ActiveItemId = 75 : PlotRenderer3.EditColor(SplitButton38, Plot.Wall(5).FillFormat.Fill.SolidColor, CInt(_formType))
             Case SplitButton662.Name : ActiveItemId = 76 : PlotRenderer3.EditColor(SplitButton662, Plot.CustomLightColor.SolidColor, CInt(_formType))
-            Case SplitButton78.Name : ActiveItemId = 77 : PlotRenderer3.EditColor(SplitButton78, Plot.FillStrip(0).Fill.Fill.SolidColor, CInt(_formType))
-            Case SplitButton100.Name : ActiveItemId = 78 : PlotRenderer3.EditColor(SplitButton100, Plot.FillStrip(1).Fill.Fill.SolidColor, CInt(_formType))
-            Case SplitButton92.Name : ActiveItemId = 79 : PlotRenderer3.EditColor(SplitButton92, Plot.FillStrip(2).Fill.Fill.SolidColor, CInt(_formType))
+            Case SplitButton78.Name : ActiveItemId = 77 : PlotRenderer3.EditColor(SplitButton78, Plot.FillStrip(0).FillFormat.Fill.SolidColor, CInt(_formType))
+            Case SplitButton100.Name : ActiveItemId = 78 : PlotRenderer3.EditColor(SplitButton100, Plot.FillStrip(1).FillFormat.Fill.SolidColor, CInt(_formType))
+            Case SplitButton92.Name : ActiveItemId = 79 : PlotRenderer3.EditColor(SplitButton92, Plot.FillStrip(2).FillFormat.Fill.SolidColor, CInt(_formType))
         End Select
         RedrawChart(False)
     End Sub

@@ -61,13 +61,13 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         ElseIf CurButton = btnSymbolColor.Name Then              'Symbol Edge, Mixed Symbol
             ' FillStrip 0, 1 and 2 hold the mixed, dark and border symbol edges. The same mapping
             ' is used in ColorButtonClick.
-            PlotRenderer3.RenderColorButton(StylePos, btnSymbolColor, SurfacePlot.FillStrip(0).Line.Fill.SolidColor)
+            PlotRenderer3.RenderColorButton(StylePos, btnSymbolColor, SurfacePlot.FillStrip(0).FillFormat.Fill.SolidColor)
 
         ElseIf CurButton = btnSymbolDarkColor.Name Then          'Symbol Edge, Dark Symbol
-            PlotRenderer3.RenderColorButton(StylePos, btnSymbolDarkColor, SurfacePlot.FillStrip(1).Line.Fill.SolidColor)
+            PlotRenderer3.RenderColorButton(StylePos, btnSymbolDarkColor, SurfacePlot.FillStrip(1).FillFormat.Fill.SolidColor)
 
         ElseIf CurButton = btnSymbolBorderColor.Name Then        'Symbol Edge, Border Color
-            PlotRenderer3.RenderColorButton(StylePos, btnSymbolBorderColor, SurfacePlot.FillStrip(2).Line.Fill.SolidColor)
+            PlotRenderer3.RenderColorButton(StylePos, btnSymbolBorderColor, SurfacePlot.FillStrip(2).FillFormat.Fill.SolidColor)
 
         End If
 
@@ -132,15 +132,15 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 
         ElseIf CurButton = btnSymbolColor.Name Then              'Symbol Edge, Mixed Symbol
             CurrentItemId = 77
-            PlotRenderer3.EditColor(btnSymbolColor, SurfacePlot.FillStrip(0).Line.Fill.SolidColor, FormType)
+            PlotRenderer3.EditColor(btnSymbolColor, SurfacePlot.FillStrip(0).FillFormat.Fill.SolidColor, FormType)
 
         ElseIf CurButton = btnSymbolDarkColor.Name Then          'Symbol Edge, Dark Symbol
             CurrentItemId = 78
-            PlotRenderer3.EditColor(btnSymbolDarkColor, SurfacePlot.FillStrip(1).Line.Fill.SolidColor, FormType)
+            PlotRenderer3.EditColor(btnSymbolDarkColor, SurfacePlot.FillStrip(1).FillFormat.Fill.SolidColor, FormType)
 
         ElseIf CurButton = btnSymbolBorderColor.Name Then        'Symbol Edge, Border Color
             CurrentItemId = 79
-            PlotRenderer3.EditColor(btnSymbolBorderColor, SurfacePlot.FillStrip(2).Line.Fill.SolidColor, FormType)
+            PlotRenderer3.EditColor(btnSymbolBorderColor, SurfacePlot.FillStrip(2).FillFormat.Fill.SolidColor, FormType)
 
         End If
 
