@@ -17,7 +17,7 @@ Partial Module AutoReportModule
             ' Row height for every picture comes from the first picture only, so later pictures of
             ' another size are still counted with this value. Example: PictureHeight 2.3 and
             ' LineSpaceHeight 4 give 9.2, plus 0.5 is 9.7, stored as 10.
-            GlobalSettings.ReportState.ExtraRows = CInt(he.PictureHeight * GlobalSettings.ReportState.LineSpaceHeight + 0.5)
+            GlobalSettings.CurrentSheetFormat.ExtraRows = CInt(he.PictureHeight * GlobalSettings.CurrentSheetFormat.LineSpaceHeight + 0.5)
             ' The title ruler is set only once: when he has none, rulers(1) is applied and kept in
             ' he for later calls.
             If he.TitleRuler.Style Is Nothing Then
@@ -30,7 +30,7 @@ Partial Module AutoReportModule
             ' When noTitle is 0 the title block is written and then closed by the empty SetValues
             ' call below. The section list is written either way.
             If noTitle = 0 Then
-                If GlobalSettings.ReportState.NowPageCode < 1 Then
+                If GlobalSettings.CurrentSheetFormat.NowPageCode < 1 Then
                     Call WriteBlankLine(he)
                 End If
                 Call WriteSectionTitle(title, title, 0, he)
@@ -75,7 +75,7 @@ Partial Module AutoReportModule
                         ' would pass MaxRowCount, PrintTitle is called again before that row.
                         ' Nothing is checked after the final picture.
                         If ((he.AfterLF = 1) And (pictureIndex < pictureCount)) Then
-                            If GlobalSettings.ReportState.Anchored + GlobalSettings.ReportState.ExtraRows > GlobalSettings.ReportState.MaxRowCount Then
+                            If GlobalSettings.CurrentSheetFormat.Anchored + GlobalSettings.CurrentSheetFormat.ExtraRows > GlobalSettings.CurrentSheetFormat.MaxRowCount Then
                                 Call PrintTitle(he, 1)
                             End If
                         End If
@@ -103,7 +103,7 @@ Partial Module AutoReportModule
                         Call InsertPicture(he)
                         Call ApplyTabsToParagraph(rulers(rulerIndex), he)
                         If ((he.AfterLF = 1) And (pictureIndex < pictureCount)) Then
-                            If GlobalSettings.ReportState.Anchored + GlobalSettings.ReportState.ExtraRows > GlobalSettings.ReportState.MaxRowCount Then
+                            If GlobalSettings.CurrentSheetFormat.Anchored + GlobalSettings.CurrentSheetFormat.ExtraRows > GlobalSettings.CurrentSheetFormat.MaxRowCount Then
                                 Call PrintTitle(he, 1)
                             End If
                         End If
@@ -132,7 +132,7 @@ Partial Module AutoReportModule
                         Call InsertPicture(he)
                         Call ApplyTabsToParagraph(rulers(rulerIndex), he)
                         If ((he.AfterLF = 1) And (pictureIndex < pictureCount)) Then
-                            If GlobalSettings.ReportState.Anchored + GlobalSettings.ReportState.ExtraRows > GlobalSettings.ReportState.MaxRowCount Then
+                            If GlobalSettings.CurrentSheetFormat.Anchored + GlobalSettings.CurrentSheetFormat.ExtraRows > GlobalSettings.CurrentSheetFormat.MaxRowCount Then
                                 Call PrintTitle(he, 1)
                             End If
                         End If
@@ -160,7 +160,7 @@ Partial Module AutoReportModule
                         Call InsertPicture(he)
                         Call ApplyTabsToParagraph(rulers(rulerIndex), he)
                         If ((he.AfterLF = 1) And (pictureIndex < pictureCount)) Then
-                            If GlobalSettings.ReportState.Anchored + GlobalSettings.ReportState.ExtraRows > GlobalSettings.ReportState.MaxRowCount Then
+                            If GlobalSettings.CurrentSheetFormat.Anchored + GlobalSettings.CurrentSheetFormat.ExtraRows > GlobalSettings.CurrentSheetFormat.MaxRowCount Then
                                 Call PrintTitle(he, 1)
                             End If
                         End If
@@ -188,7 +188,7 @@ Partial Module AutoReportModule
                         Call InsertPicture(he)
                         Call ApplyTabsToParagraph(rulers(rulerIndex), he)
                         If ((he.AfterLF = 1) And (pictureIndex < pictureCount)) Then
-                            If GlobalSettings.ReportState.Anchored + GlobalSettings.ReportState.ExtraRows > GlobalSettings.ReportState.MaxRowCount Then
+                            If GlobalSettings.CurrentSheetFormat.Anchored + GlobalSettings.CurrentSheetFormat.ExtraRows > GlobalSettings.CurrentSheetFormat.MaxRowCount Then
                                 Call PrintTitle(he, 1)
                             End If
                         End If
@@ -216,7 +216,7 @@ Partial Module AutoReportModule
                         Call InsertPicture(he)
                         Call ApplyTabsToParagraph(rulers(rulerIndex), he)
                         If ((he.AfterLF = 1) And (pictureIndex < pictureCount)) Then
-                            If GlobalSettings.ReportState.Anchored + GlobalSettings.ReportState.ExtraRows > GlobalSettings.ReportState.MaxRowCount Then
+                            If GlobalSettings.CurrentSheetFormat.Anchored + GlobalSettings.CurrentSheetFormat.ExtraRows > GlobalSettings.CurrentSheetFormat.MaxRowCount Then
                                 Call PrintTitle(he, 1)
                             End If
                         End If
@@ -244,7 +244,7 @@ Partial Module AutoReportModule
                         Call InsertPicture(he)
                         Call ApplyTabsToParagraph(rulers(rulerIndex), he)
                         If ((he.AfterLF = 1) And (pictureIndex < pictureCount)) Then
-                            If GlobalSettings.ReportState.Anchored + GlobalSettings.ReportState.ExtraRows > GlobalSettings.ReportState.MaxRowCount Then
+                            If GlobalSettings.CurrentSheetFormat.Anchored + GlobalSettings.CurrentSheetFormat.ExtraRows > GlobalSettings.CurrentSheetFormat.MaxRowCount Then
                                 Call PrintTitle(he, 1)
                             End If
                         End If
@@ -272,7 +272,7 @@ Partial Module AutoReportModule
                         Call InsertPicture(he)
                         Call ApplyTabsToParagraph(rulers(rulerIndex), he)
                         If ((he.AfterLF = 1) And (pictureIndex < pictureCount)) Then
-                            If GlobalSettings.ReportState.Anchored + GlobalSettings.ReportState.ExtraRows > GlobalSettings.ReportState.MaxRowCount Then
+                            If GlobalSettings.CurrentSheetFormat.Anchored + GlobalSettings.CurrentSheetFormat.ExtraRows > GlobalSettings.CurrentSheetFormat.MaxRowCount Then
                                 Call PrintTitle(he, 1)
                             End If
                         End If
@@ -300,7 +300,7 @@ Partial Module AutoReportModule
                         Call InsertPicture(he)
                         Call ApplyTabsToParagraph(rulers(rulerIndex), he)
                         If ((he.AfterLF = 1) And (pictureIndex < pictureCount)) Then
-                            If GlobalSettings.ReportState.Anchored + GlobalSettings.ReportState.ExtraRows > GlobalSettings.ReportState.MaxRowCount Then
+                            If GlobalSettings.CurrentSheetFormat.Anchored + GlobalSettings.CurrentSheetFormat.ExtraRows > GlobalSettings.CurrentSheetFormat.MaxRowCount Then
                                 Call PrintTitle(he, 1)
                             End If
                         End If
@@ -328,7 +328,7 @@ Partial Module AutoReportModule
                         Call InsertPicture(he)
                         Call ApplyTabsToParagraph(rulers(rulerIndex), he)
                         If ((he.AfterLF = 1) And (pictureIndex < pictureCount)) Then
-                            If GlobalSettings.ReportState.Anchored + GlobalSettings.ReportState.ExtraRows > GlobalSettings.ReportState.MaxRowCount Then
+                            If GlobalSettings.CurrentSheetFormat.Anchored + GlobalSettings.CurrentSheetFormat.ExtraRows > GlobalSettings.CurrentSheetFormat.MaxRowCount Then
                                 Call PrintTitle(he, 1)
                             End If
                         End If
@@ -343,7 +343,7 @@ Partial Module AutoReportModule
                         Call InsertPicture(he)
                         Call ApplyTabsToParagraph(rulers(rulerIndex), he)
                         If ((he.AfterLF = 1) And (pictureIndex < pictureCount)) Then
-                            If GlobalSettings.ReportState.Anchored + GlobalSettings.ReportState.ExtraRows > GlobalSettings.ReportState.MaxRowCount Then
+                            If GlobalSettings.CurrentSheetFormat.Anchored + GlobalSettings.CurrentSheetFormat.ExtraRows > GlobalSettings.CurrentSheetFormat.MaxRowCount Then
                                 Call PrintTitle(he, 1)
                             End If
                         End If
@@ -611,7 +611,7 @@ Partial Module AutoReportModule
                 Call SetValues(StringTable.ReadString(530348), 0, picture)
                 ' A picture that follows another on the same row writes the separator string and
                 ' lowers Anchored by one.
-                GlobalSettings.ReportState.Anchored = GlobalSettings.ReportState.Anchored - 1
+                GlobalSettings.CurrentSheetFormat.Anchored = GlobalSettings.CurrentSheetFormat.Anchored - 1
             End If
 
             ' Scaling is repeated for each picture, so DisplayRatio fits each file even though the
@@ -622,7 +622,7 @@ Partial Module AutoReportModule
             If picture.AfterLF = 1 Then
                 ' Only a picture that ends a row adds ExtraRows to Anchored, which is the count
                 ' LayoutPictures compares with MaxRowCount.
-                GlobalSettings.ReportState.Anchored = GlobalSettings.ReportState.Anchored + GlobalSettings.ReportState.ExtraRows
+                GlobalSettings.CurrentSheetFormat.Anchored = GlobalSettings.CurrentSheetFormat.Anchored + GlobalSettings.CurrentSheetFormat.ExtraRows
                 Call SetValues(StringTable.ReadString(530262), 0, picture)
             End If
         End If

@@ -288,7 +288,7 @@ Partial Friend NotInheritable Class BeliefPropagator
 	''' </summary>
 	Private Sub BuildReport()
 
-		GlobalSettings.ReportState.ActiveFlag = 0
+		GlobalSettings.CurrentSheetFormat.ActiveFlag = 0
 		' Progress notes go to the notes box before the sections they announce are written.
 		StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, _messages(93))
 

@@ -8,7 +8,7 @@ Partial Friend NotInheritable Class ChartCalculator2
 
 	Private Sub BuildReport()
 
-		GlobalSettings.ReportState.ActiveFlag = 0
+		GlobalSettings.CurrentSheetFormat.ActiveFlag = 0
 		StyleMapper.AppendLine(_panel.RichTextBox_Notes, _messages(33))
 		StyleMapper.AppendLine(_panel.RichTextBox_Notes, _messages(46))
 

@@ -896,7 +896,7 @@ Partial Module HazardRatioCalculator
                             AutoReportModule.AppendValues(t2(1), 0, t2(2), k.DoublePrecision, t2(3), k.DoublePrecision, t2(4), k.DoublePrecision, t2(5), k.DoublePrecision, t2(6), k.DoublePrecision, t2(7), k.DoublePrecision, Fm, "", 0)
                             ' Once the anchored row count reaches MaxRowCount, J1 is cleared so
                             ' that the header is written again before the next pair.
-                            If (GlobalSettings.ReportState.Anchored >= GlobalSettings.ReportState.MaxRowCount) Then
+                            If (GlobalSettings.CurrentSheetFormat.Anchored >= GlobalSettings.CurrentSheetFormat.MaxRowCount) Then
                                 J1 = 0
                             End If
                         End If

@@ -429,7 +429,7 @@ Module KaplanMeierReports
                             ' The header is written whenever ShowRej is 0. ShowRej is set to
                             ' ReportState.Anchored and rises by one per row, so the header repeats
                             ' only if that value starts negative and climbs back to 0.
-                            ShowRej = GlobalSettings.ReportState.Anchored
+                            ShowRej = GlobalSettings.CurrentSheetFormat.Anchored
                         End If
                         J2 = DC.GOrder(jj)
                         DC.GroupCount = J2
@@ -606,7 +606,7 @@ Module KaplanMeierReports
                                 StringTable.ReadString(623568), 0,
                                 StringTable.ReadString(623568), 0, he
                                 )
-                                ShowRej = GlobalSettings.ReportState.Anchored
+                                ShowRej = GlobalSettings.CurrentSheetFormat.Anchored
                             End If
                             ShowRej = ShowRej + 1
                             ReDim F(8)
@@ -928,7 +928,7 @@ Module KaplanMeierReports
                             StringTable.ReadString(623568), 0, he
                             )
                         End If
-                        ShowRej = GlobalSettings.ReportState.Anchored
+                        ShowRej = GlobalSettings.CurrentSheetFormat.Anchored
                     End If
                     For jj = 1 To DC.NumGroups
                         J2 = DC.GOrder(jj)
@@ -1081,7 +1081,7 @@ Module KaplanMeierReports
                             StringTable.ReadString(842802), 0, he
                             )
                         End If
-                        ShowRej = GlobalSettings.ReportState.Anchored
+                        ShowRej = GlobalSettings.CurrentSheetFormat.Anchored
                     End If
                     For jj = 1 To DC.NumGroups
                         J2 = DC.GOrder(jj)

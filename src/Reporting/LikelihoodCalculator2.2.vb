@@ -332,7 +332,7 @@ Namespace Reporting
 
             Report.Ptt.Line3a = ""
             Report.Ptt.Line3b = ""
-            GlobalSettings.ReportState.ActiveFlag = 0
+            GlobalSettings.CurrentSheetFormat.ActiveFlag = 0
 
             If _panelObjects(196).V(0) <> 0 Then WriteMainReport()
             If _panelObjects(20).V(0) <> 0 Then WriteSweepReport()

@@ -367,7 +367,7 @@ Namespace Reporting
             _reportDocument.Ptt.Line3a = ""
             _reportDocument.Ptt.Line3b = ""
 
-            GlobalSettings.ReportState.ActiveFlag = 0
+            GlobalSettings.CurrentSheetFormat.ActiveFlag = 0
 
             If _panelObjects(196).V(0) <> 0 Then
                 Call WriteSummaryTable(Y, SubY)

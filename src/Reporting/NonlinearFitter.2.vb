@@ -133,7 +133,7 @@ Namespace Reporting
             ChartHelpers.PollForCancel()
             AutoReportModule.ResetDocumentState(_heState)
             InitializeRulers()
-            GlobalSettings.ReportState.ActiveFlag = -1
+            GlobalSettings.CurrentSheetFormat.ActiveFlag = -1
             _heState.Ptt.Title = _reportLabels(1)
             _heState.Ptt.Line1a = _reportLabels(16)
             _heState.Ptt.Line1b = _fitState.FPT.LabY

@@ -4,7 +4,7 @@ Partial Friend NotInheritable Class ProjectData2
         '----------------------------------------------
         '---Subroutine Begins Here---------------------
         '----------------------------------------------
-        GlobalSettings.ReportState.ActiveFlag = 0
+        GlobalSettings.CurrentSheetFormat.ActiveFlag = 0
         Dim Temp0() As String
         With _panelForm
             StyleMapper.AppendLine(.RichTextBox_Notes, _captions(33))

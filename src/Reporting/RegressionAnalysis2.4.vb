@@ -173,7 +173,7 @@ Partial Friend NotInheritable Class RegressionAnalysis2
         Else
             MainReport.Ptt.Line3a = AutoReportModule.BuildPageLabel()
         End If
-        GlobalSettings.ReportState.ActiveFlag = 0
+        GlobalSettings.CurrentSheetFormat.ActiveFlag = 0
 
         Call LifeTableCalculator.ComputeRandomizationProbability(XValues, YValues, Weights, Regression, ParentPanel)
         If PanelObjects(16).V(0) <> 0 Then

@@ -33,7 +33,7 @@ Partial Friend NotInheritable Class RegressionReport
             _header.Ptt.Line4a = _results.Warning
         End If
 
-        GlobalSettings.ReportState.ActiveFlag = 0
+        GlobalSettings.CurrentSheetFormat.ActiveFlag = 0
 
         If _panelObjects(257).V(0) <> 0 Then
             WriteDiagnostics()

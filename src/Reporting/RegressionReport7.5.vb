@@ -27,7 +27,7 @@ Namespace Reporting
 
 
             '******************   Begin Output Options Panel Selections **********************
-            GlobalSettings.ReportState.ActiveFlag = 0
+            GlobalSettings.CurrentSheetFormat.ActiveFlag = 0
 
             If _sectionACount > 0 Then
                 ' Only this block takes PictureSizeXY. The four note-section blocks below take

@@ -68,7 +68,7 @@ Namespace Reporting
 
         Private Sub WriteTable()
             Remark = Labels(14)
-            Revision = GlobalSettings.ReportState.Anchored
+            Revision = GlobalSettings.CurrentSheetFormat.Anchored
             Version = Revision
             ' Pass 0 writes the column headers and the overall row. Each later pass writes the
             ' terms of that length.

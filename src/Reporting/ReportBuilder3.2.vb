@@ -190,7 +190,7 @@ Namespace Reporting
                     StyleMapper.AppendLine(Panel2.RichTextBox_Notes, GlobalSettings.UpdateMessages(114))
 
                     Call AutoReportModule.ResetPageTitle(HeKind.Ptt)
-                    GlobalSettings.ReportState.ActiveFlag = 0
+                    GlobalSettings.CurrentSheetFormat.ActiveFlag = 0
 
                     ' Slots 1 to AxisX hold the break variables, slot AxisX+1 the primary factor
                     ' and slot AxisX+2 the secondary factor. With 3 break variables, NumVars is 5.
@@ -226,7 +226,7 @@ Namespace Reporting
 
                             ' Set after the statistics run for this pair. With 4 breaks this gives
                             ' 10.
-                            GlobalSettings.ReportState.ExtraRows = BreakParameters(1).NumBreaks + 6
+                            GlobalSettings.CurrentSheetFormat.ExtraRows = BreakParameters(1).NumBreaks + 6
                             HeKind.Ptt.Title = StringTable.ReadString(892887)
 
                             ' Only written when a frequency variable is chosen. It stays the same
@@ -254,8 +254,8 @@ Namespace Reporting
                                 Call BuildBreakTable()
                                 ' Only the Hidden branch resets these after the break table. The
                                 ' Shown branch calls WriteSectionTitleIfNeeded instead.
-                                GlobalSettings.ReportState.EndIndex = -1
-                                GlobalSettings.ReportState.ActiveFlag = -1
+                                GlobalSettings.CurrentSheetFormat.EndIndex = -1
+                                GlobalSettings.CurrentSheetFormat.ActiveFlag = -1
                                 Call AutoReportModule.HandlePageBreak(HeKind)
                             End If
 
@@ -274,7 +274,7 @@ Namespace Reporting
                     StyleMapper.AppendLine(Panel2.RichTextBox_Notes, GlobalSettings.UpdateMessages(114))
 
                     Call AutoReportModule.ResetPageTitle(HeKind.Ptt)
-                    GlobalSettings.ReportState.ActiveFlag = 0
+                    GlobalSettings.CurrentSheetFormat.ActiveFlag = 0
 
                     ' With no break variables, slot 1 holds the primary factor and slot 2 the
                     ' secondary factor. Both are read below, after ComputeBreaks.
@@ -295,7 +295,7 @@ Namespace Reporting
 
                     StyleMapper.AppendLine(Panel2.RichTextBox_Notes, StringTable.ReadString(1108876))
 
-                    GlobalSettings.ReportState.ExtraRows = BreakParameters(1).NumBreaks + 6
+                    GlobalSettings.CurrentSheetFormat.ExtraRows = BreakParameters(1).NumBreaks + 6
                     HeKind.Ptt.Title = StringTable.ReadString(892887)
 
                     HeKind.Ptt.Line3a = StringTable.ReadString(671816)

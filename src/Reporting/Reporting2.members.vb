@@ -17,9 +17,11 @@ Partial Module Reporting2
         Dim LastFmt As Integer
         Dim LastSectionIndex As Integer
         Dim LinePosition As Integer
+        Dim LineSpaceHeight As Double       ' Rows per unit of picture height
         Dim LinesPerInch As Double
         Dim Marked As Integer
         Dim MaxRowCount As Integer          ' Rows on a page
+        Dim NowPageCode As Integer
         Dim OutputCount As Integer
         Dim PageCount As Integer
         Dim PageNumber As Integer

@@ -5,7 +5,7 @@ Namespace Reporting
     Partial Friend NotInheritable Class TwoStageRegression
 
         Private Sub WriteCoefficientTable()
-            If _showDetail Then GlobalSettings.ReportState.ExtraRows = GlobalSettings.ReportState.ExtraRows + 2
+            If _showDetail Then GlobalSettings.CurrentSheetFormat.ExtraRows = GlobalSettings.CurrentSheetFormat.ExtraRows + 2
             _linesOnPage = 0
 
             Dim nResp As Integer

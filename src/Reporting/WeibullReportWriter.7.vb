@@ -68,7 +68,7 @@ Partial Friend NotInheritable Class WeibullReportWriter
                      If Len(FirstColumn(LineIndex) & SecondColumn(LineIndex) & ThirdColumn(LineIndex) & FourthColumn(LineIndex) & ValuesColumnC(LineIndex)) > 0 Then AutoReportModule.Invoke(FirstColumn(LineIndex), 0, SecondColumn(LineIndex), 0, ThirdColumn(LineIndex), 0, FourthColumn(LineIndex), 0, ValuesColumnC(LineIndex), 0, CurrentHeType)
                   Next LineIndex
 
-                  HeaderRowCount = GlobalSettings.ReportState.Anchored
+                  HeaderRowCount = GlobalSettings.CurrentSheetFormat.Anchored
                End If
 
                AutoReportModule.AppendValues(RowValues(1), Alignment, RowValues(2), Alignment, RowValues(3), Alignment, RowValues(4), Alignment, RowValues(5), Alignment, CurrentHeType, "", 0)

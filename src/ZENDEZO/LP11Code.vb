@@ -217,7 +217,7 @@ Namespace ZENDEZO
 
             StyleMapper.AppendLine(NotesPanel.RichTextBox_Notes, StringTable.ReadString(824048))
 
-            GlobalSettings.ReportState.ActiveFlag = 0
+            GlobalSettings.CurrentSheetFormat.ActiveFlag = 0
 
             ' Each section is optional, and they print in this order: solution, constraint matrix,
             ' constraint values.
@@ -891,7 +891,7 @@ L2:
 
             MatPrintType.CornerText1 = StringTable.ReadString(1204295)
 
-            MatPrintType.MaxRows = GlobalSettings.ReportState.MaxRowCount
+            MatPrintType.MaxRows = GlobalSettings.CurrentSheetFormat.MaxRowCount
 
             MatPrintType.MaxColumns = 6
 
@@ -899,7 +899,7 @@ L2:
 
             MatPrintType.DataRuler = aRuler(4)
 
-            GlobalSettings.ReportState.ExtraRows = 4 + iDataCount
+            GlobalSettings.CurrentSheetFormat.ExtraRows = 4 + iDataCount
 
             For c = 1 To 6
                 MatPrintType.ColFormat(c) = cFormats(1)

@@ -160,7 +160,7 @@ Partial Public NotInheritable Class StemLeafClass
         End With
 
         AutoReportModule.ResetDocumentState(ChartOptions)
-        GlobalSettings.ReportState.Anchored = 0
+        GlobalSettings.CurrentSheetFormat.Anchored = 0
         AutoReportModule.ResetPageTitle(ChartOptions.Ptt)
         VariableSet.MaxBreaks = 5
         ' Break slots 1 to 5 are read from columns 4 to 8; slot 0 is not set here.
@@ -179,9 +179,9 @@ Partial Public NotInheritable Class StemLeafClass
                 If J < NumFactors Then
                     ' ActiveFlag is set before the break, and Anchored is cleared after it, for
                     ' the next section.
-                    GlobalSettings.ReportState.ActiveFlag = -1
+                    GlobalSettings.CurrentSheetFormat.ActiveFlag = -1
                     Call AutoReportModule.HandlePageBreak(ChartOptions)
-                    GlobalSettings.ReportState.Anchored = 0
+                    GlobalSettings.CurrentSheetFormat.Anchored = 0
                 End If
             Next J
         Else
@@ -191,9 +191,9 @@ Partial Public NotInheritable Class StemLeafClass
                     ' A break is inserted only when both J and K are below their limits, so none
                     ' follows any group of the last factor.
                     If J < NumFactors And K < VariableSet.NumBreaks Then
-                        GlobalSettings.ReportState.ActiveFlag = -1
+                        GlobalSettings.CurrentSheetFormat.ActiveFlag = -1
                         Call AutoReportModule.HandlePageBreak(ChartOptions)
-                        GlobalSettings.ReportState.Anchored = 0
+                        GlobalSettings.CurrentSheetFormat.Anchored = 0
                     End If
                 Next K
             Next J

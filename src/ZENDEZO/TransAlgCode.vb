@@ -456,7 +456,7 @@ Public NotInheritable Class TransAlgCode
         AutoReportModule.SetTabs(TransCalRulers(1), 7, 0.5, 2.0, 2.75, 3.75, 4.75, 5.75, 6.75, 0, 0, 0, 0, 0, 0, 0)
         ChartOptions.Ptt.Title = StringTable.ReadString(1393854)
         StyleMapper.AppendLine(NotesPanel.RichTextBox_Notes, StringTable.ReadString(824048))
-        GlobalSettings.ReportState.ActiveFlag = 0
+        GlobalSettings.CurrentSheetFormat.ActiveFlag = 0
 
         ' Each report is produced only when its option in ColumnTable is non-zero.
         If ColumnTable(14).V(0) <> 0 Then
@@ -502,11 +502,11 @@ EndTheProc:
         InC.BoldHeaders = True
         InC.UnderlineHeaders = False
         InC.CornerText1 = StringTable.ReadString(825203)
-        InC.MaxRows = GlobalSettings.ReportState.MaxRowCount
+        InC.MaxRows = GlobalSettings.CurrentSheetFormat.MaxRowCount
         InC.MaxColumns = 6
         InC.LabelRuler = TransCalRulers(4)
         InC.DataRuler = TransCalRulers(4)
-        GlobalSettings.ReportState.ExtraRows = 4 + TransCalPSq
+        GlobalSettings.CurrentSheetFormat.ExtraRows = 4 + TransCalPSq
         For i = 1 To 6
             InC.ColFormat(i) = Formats(1)
         Next i
@@ -544,11 +544,11 @@ EndTheProc:
         InC.BoldHeaders = True
         InC.UnderlineHeaders = False
         InC.CornerText1 = StringTable.ReadString(825203)
-        InC.MaxRows = GlobalSettings.ReportState.MaxRowCount
+        InC.MaxRows = GlobalSettings.CurrentSheetFormat.MaxRowCount
         InC.MaxColumns = 6
         InC.LabelRuler = TransCalRulers(4)
         InC.DataRuler = TransCalRulers(4)
-        GlobalSettings.ReportState.ExtraRows = 4 + TransCalPSq
+        GlobalSettings.CurrentSheetFormat.ExtraRows = 4 + TransCalPSq
         Dim i As Integer
         For i = 1 To 6
             InC.ColFormat(i) = Formats(1)
