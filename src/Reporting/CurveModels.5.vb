@@ -113,11 +113,11 @@ Partial Module CurveModels
               Case = 0
                 SPT.GroupCount(iGroup) = SPIT.ScatterParms.CG(iGroup).NumObs
               Case = 2
-                SPT.GroupCount(iGroup) = SPIT.ScatterParms.CF.FPT.NumRows
+                SPT.GroupCount(iGroup) = SPIT.ScatterParms.CurveFit.FPT.NumRows
               Case = 1
-                SPT.GroupCount(iGroup) = SPIT.ScatterParms.CF.FPT.NumRows
+                SPT.GroupCount(iGroup) = SPIT.ScatterParms.CurveFit.FPT.NumRows
               Case = 3
-                SPT.GroupCount(iGroup) = SPIT.ScatterParms.CF.FPT.NumRows
+                SPT.GroupCount(iGroup) = SPIT.ScatterParms.CurveFit.FPT.NumRows
             End Select
           End If
         Next iGroup
@@ -453,7 +453,7 @@ Partial Module CurveModels
                     Select Case SPIT.ScatterParms.CurveFit.FPT.FuncType
                       Case = 1
                         .LineBaselines(I) = TempX
-                        Select Case SPIT.ScatterParms.CF.FPT.RoutineSet
+                        Select Case SPIT.ScatterParms.CurveFit.FPT.RoutineSet
                           Case = 0
                             Call EvaluateModel(TranX, SPIT.ScatterParms.CF.FPT.ModelType, SPIT.ScatterParms.CG(iGroup), ResidY)
                             ResidY = FitRoutines.BackTransformY(SPIT.ScatterParms.CF.FPT.YTransNo, ResidY)
@@ -477,7 +477,7 @@ Partial Module CurveModels
                         End Select
                       Case = 2
                         .LineBaselines(I) = TempX
-                        Select Case SPIT.ScatterParms.CF.FPT.RoutineSet
+                        Select Case SPIT.ScatterParms.CurveFit.FPT.RoutineSet
                           Case = 0
                             Call EvaluateModel(TempX, SPIT.ScatterParms.CF.FPT.ModelType, SPIT.ScatterParms.CG(iGroup), ResidY)
                             .LineBaselines(I) = TempX
@@ -633,7 +633,7 @@ Partial Module CurveModels
                       ' Groups with no observations were given empty arrays above and are skipped.
                       ' Writing into them would run past their bounds.
                       If SPT.GroupCount(iGroup2) > 0 Then
-                        Select Case SPIT.ScatterParms.CF.FPT.RoutineSet
+                        Select Case SPIT.ScatterParms.CurveFit.FPT.RoutineSet
                           Case = 0
                             Call FitRoutines.UpdatePlotPoint(iGroup2, 1, PIL.XTran, PIL, SPIT.ScatterParms.CF, SPIT.ScatterParms.CG(iGroup2))
                             With SUB_Group.Runs(SPT.RegLine.ID).Entries(iGroup2)
@@ -685,7 +685,7 @@ Partial Module CurveModels
                   Case = 2
                     For iGroup = 1 To SPT.PD.NumGroups
                       If SPT.GroupCount(iGroup) > 0 Then
-                        Select Case SPIT.ScatterParms.CF.FPT.RoutineSet
+                        Select Case SPIT.ScatterParms.CurveFit.FPT.RoutineSet
                           Case = 0
                             Call FitRoutines.UpdatePlotPoint(iGroup, 1, PIL.XVal, PIL, SPIT.ScatterParms.CF, SPIT.ScatterParms.CG(iGroup))
                             With SUB_Group.Runs(SPT.RegLine.ID).Entries(iGroup)
