@@ -153,8 +153,8 @@ Partial Module LegendStructures
 
 
     Partial Public Structure PenType
-        ''' <summary>The drawing pen made from these settings; Clone leaves it out.</summary>
-        <NonSerialized()> Public Pen As System.Drawing.Pen
+        ''' <summary>The number of the pen made from these settings (AxisScaling.CreatePen); Clone leaves it out.</summary>
+        Public Pen As Integer
     End Structure
 
 End Module
