@@ -367,7 +367,7 @@ Partial Public NotInheritable Class ContourPlotFrm
                     Reporting.PlotRenderer3.BindCheckState(CheckBoxB, ContourPlot.DataLimits.YIntsOnly)
                 Case CheckBoxFour.Name
                     _dataLimitsChanged = 1
-                    Reporting.PlotRenderer3.BindCheckState(CheckBoxFour, ContourPlot.DataLimits.ZIntsOnly)
+                    Reporting.PlotRenderer3.SetFlagFromCheckBox(CheckBoxFour, ContourPlot.DataLimits.ZIntsOnly)
                 Case CheckBoxNCSlot08.Name
                     ' The gradient fill and gradient legend options each enable their own panel.
                     ' Frame, title and labels of the gradient legend are separate switches under
