@@ -349,8 +349,8 @@ Partial Module AxisLabelRenderer
 
                 Response = ""
 
-                Call AxisHelper.MeasureAxisLabels(Prob.Axis(0), GR2, 0)
-                Call AxisHelper.MeasureAxisLabels(Prob.Axis(1), GR2, 0)
+                Call ForestPlotRenderer.MeasureAxisLabels(Prob.Axis(0), GR2, 0)
+                Call ForestPlotRenderer.MeasureAxisLabels(Prob.Axis(1), GR2, 0)
 
 
                 MeasureReferenceLabels(Prob.Axis(3), LastStart, GR2)

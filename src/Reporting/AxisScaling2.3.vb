@@ -355,10 +355,10 @@ Partial Module AxisScaling2
                 Dim STx As String = ""
 
 
-                AxisHelper.AxisGeneralLabeling(Plt.Axis(Plt.Parms.VtDen), g, 0)
-                AxisHelper.AxisGeneralLabeling(Plt.Axis(Plt.Parms.VtHet), g, 0)
-                AxisHelper.AxisGeneralLabeling(Plt.Axis(Plt.Parms.HtDen), g, 0)
-                AxisHelper.AxisGeneralLabeling(Plt.Axis(Plt.Parms.HtHet), g, 0)
+                ForestPlotRenderer.MeasureAxisLabels(Plt.Axis(Plt.Parms.VtDen), g, 0)
+                ForestPlotRenderer.MeasureAxisLabels(Plt.Axis(Plt.Parms.VtHet), g, 0)
+                ForestPlotRenderer.MeasureAxisLabels(Plt.Axis(Plt.Parms.HtDen), g, 0)
+                ForestPlotRenderer.MeasureAxisLabels(Plt.Axis(Plt.Parms.HtHet), g, 0)
 
                 ' Label sizes are measured into Ref.LabWidth and Ref.LabHeight of the heat-map
                 ' axes before LayoutAxes runs. Any change to the label arrays must happen before

@@ -272,14 +272,14 @@ Module BarChart3DBuilder
         ' factor it is hidden in BuildChart.
         LegendDrawing.ComputeAxisScale(settings.NumFactors, settings.Axis(2), boxData.SPL, canvas, False)
         LegendDrawing.ComputeAxisScale(settings.NumFactors, settings.Axis(3), boxData.SPL, canvas, False)
-        AxisHelper.MeasureAxis(settings.Axis(2), canvas, 0.0)
-        AxisHelper.MeasureAxis(settings.Axis(3), canvas, 0.0)
-        AxisHelper.MeasureAxis(settings.Axis(0), canvas, 0.0)
-        AxisHelper.MeasureAxis(settings.Axis(1), canvas, 0.0)
+        ForestPlotRenderer.MeasureAxisLabels(settings.Axis(2), canvas, 0.0)
+        ForestPlotRenderer.MeasureAxisLabels(settings.Axis(3), canvas, 0.0)
+        ForestPlotRenderer.MeasureAxisLabels(settings.Axis(0), canvas, 0.0)
+        ForestPlotRenderer.MeasureAxisLabels(settings.Axis(1), canvas, 0.0)
         If settings.NumFactors = 2 Then
             PlotRenderer3.ComputeAxisRange(settings.Axis(4))
             LegendDrawing.ComputeAxisScale(settings.NumFactors, settings.Axis(4), boxData.SPL, canvas, True)
-            AxisHelper.MeasureAxis(settings.Axis(4), canvas, 0.0)
+            ForestPlotRenderer.MeasureAxisLabels(settings.Axis(4), canvas, 0.0)
         End If
         ' Without a custom value, the bar baseline is the axis end nearest zero. For an axis from
         ' -20 to -5 it is -5; from -10 to 30 it is 0; from 5 to 50 it is 5.

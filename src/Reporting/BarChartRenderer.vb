@@ -356,10 +356,10 @@ Partial Module BarChartRenderer
                     e.Meta.Max(Yi) = e.Axis(e.Meta.LoNum).Ref.Maximum
                     e.Meta.Min(Yi) = e.Axis(e.Meta.LoNum).Ref.Minimum
 
-                    AxisHelper.MeasureAxis(e.Axis(e.Meta.LoNum), Gfx, 0.0#)
-                    AxisHelper.MeasureAxis(e.Axis(e.Meta.HiNum), Gfx, 0.0#)
-                    AxisHelper.MeasureAxis(e.Axis(e.Meta.LowGroup), Gfx, 0.0#)
-                    AxisHelper.MeasureAxis(e.Axis(e.Meta.HighGroup), Gfx, 0.0#)
+                    ForestPlotRenderer.MeasureAxisLabels(e.Axis(e.Meta.LoNum), Gfx, 0.0#)
+                    ForestPlotRenderer.MeasureAxisLabels(e.Axis(e.Meta.HiNum), Gfx, 0.0#)
+                    ForestPlotRenderer.MeasureAxisLabels(e.Axis(e.Meta.LowGroup), Gfx, 0.0#)
+                    ForestPlotRenderer.MeasureAxisLabels(e.Axis(e.Meta.HighGroup), Gfx, 0.0#)
 
                     PlotFormFactory.BuildExtraLines(e.NumExtraLines, e.ExtraLines, e.ExtraLineAddEnds, e.GridLine1(LoVert), e.GridLine2(LoVert), e.GridLine1(HiVert), e.GridLine2(HiVert))
 

@@ -293,10 +293,10 @@ Loop22:
 
                     ' Tick labels are measured with the metafile's Graphics before
                     ' ArrangePlotLayout, which needs their sizes.
-                    Call AxisHelper.MeasureTickLabels(plot.Axis(0), Gr, 0)
-                    Call AxisHelper.MeasureTickLabels(plot.Axis(1), Gr, 0)
-                    Call AxisHelper.MeasureTickLabels(plot.Axis(3), Gr, 0)
-                    Call AxisHelper.MeasureTickLabels(plot.Axis(2), Gr, 0)
+                    Call ForestPlotRenderer.MeasureAxisLabels(plot.Axis(0), Gr, 0)
+                    Call ForestPlotRenderer.MeasureAxisLabels(plot.Axis(1), Gr, 0)
+                    Call ForestPlotRenderer.MeasureAxisLabels(plot.Axis(3), Gr, 0)
+                    Call ForestPlotRenderer.MeasureAxisLabels(plot.Axis(2), Gr, 0)
                     If plot.XDisplayIndexes Then
                         ' When X shows display indexes, the axis labels are laid out from the mean
                         ' line's kept points.

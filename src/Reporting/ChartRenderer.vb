@@ -399,7 +399,7 @@ Namespace Reporting
 					pBarChart.Meta.Max(iY) = pBarChart.Axis(pBarChart.Meta.LoNum).Ref.Maximum
 					pBarChart.Meta.Min(iY) = pBarChart.Axis(pBarChart.Meta.LoNum).Ref.Minimum
 					TempLab = ""
-					AxisHelper.PrepareAxis(pBarChart.Axis(pBarChart.Meta.LoNum), M, 0)
+					ForestPlotRenderer.MeasureAxisLabels(pBarChart.Axis(pBarChart.Meta.LoNum), M, 0)
 					Select Case pBarChart.AxisScale
 						Case Enums._ParetoScale.Individual
 							YMax = pBarChart.Axis(pBarChart.Meta.HiNum).Ref.Maximum
@@ -409,8 +409,8 @@ Namespace Reporting
 					' The right-hand number axis gets the top of the left axis on the Individual
 					' scale, and the raw YTotal on the Cumulative scale.
 					AxisHelper.PrepareAxis(pBarChart.Axis(pBarChart.Meta.HiNum), M, YMax)
-					AxisHelper.PrepareAxis(pBarChart.Axis(pBarChart.Meta.LowGroup), M, 0)
-					AxisHelper.PrepareAxis(pBarChart.Axis(pBarChart.Meta.HighGroup), M, 0)
+					ForestPlotRenderer.MeasureAxisLabels(pBarChart.Axis(pBarChart.Meta.LowGroup), M, 0)
+					ForestPlotRenderer.MeasureAxisLabels(pBarChart.Axis(pBarChart.Meta.HighGroup), M, 0)
 
 					PlotFormFactory.BuildExtraLines(pBarChart.NumExtraLines, pBarChart.ExtraLines, pBarChart.ExtraLineAddEnds, pBarChart.GridLine1(0), pBarChart.GridLine2(0), pBarChart.GridLine1(1), pBarChart.GridLine2(1))
 

@@ -237,10 +237,10 @@ Partial Module ContourRenderer
                 plot.Meta.Max(plot.Meta.YAxisIndex) = plot.Axis(0).Ref.Maximum
                 plot.Meta.Min(plot.Meta.YAxisIndex) = plot.Axis(0).Ref.Minimum
 
-                Call AxisHelper.PrepareAxis(plot.Axis(0), gr, 0)
-                Call AxisHelper.PrepareAxis(plot.Axis(1), gr, 0)
-                Call AxisHelper.PrepareAxis(plot.Axis(3), gr, 0)
-                Call AxisHelper.PrepareAxis(plot.Axis(2), gr, 0)
+                Call ForestPlotRenderer.MeasureAxisLabels(plot.Axis(0), gr, 0)
+                Call ForestPlotRenderer.MeasureAxisLabels(plot.Axis(1), gr, 0)
+                Call ForestPlotRenderer.MeasureAxisLabels(plot.Axis(3), gr, 0)
+                Call ForestPlotRenderer.MeasureAxisLabels(plot.Axis(2), gr, 0)
 
                 ' The contour grid and the levels are built from the trimmed plotArray and the
                 ' kept-sample count. The same zLevels array later supplies the legend text for

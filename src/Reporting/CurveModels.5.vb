@@ -844,10 +844,10 @@ Partial Module CurveModels
 
         ' Axis text is measured against the metafile graphics before layout, because
         ' LayoutScatterPlot positions the axes from these sizes.
-        Call AxisHelper.MeasureAxisText(SPT.Axis(0), Graph, 0)
-        Call AxisHelper.MeasureAxisText(SPT.Axis(1), Graph, 0)
-        Call AxisHelper.MeasureAxisText(SPT.Axis(3), Graph, 0)
-        Call AxisHelper.MeasureAxisText(SPT.Axis(2), Graph, 0)
+        Call ForestPlotRenderer.MeasureAxisLabels(SPT.Axis(0), Graph, 0)
+        Call ForestPlotRenderer.MeasureAxisLabels(SPT.Axis(1), Graph, 0)
+        Call ForestPlotRenderer.MeasureAxisLabels(SPT.Axis(3), Graph, 0)
+        Call ForestPlotRenderer.MeasureAxisLabels(SPT.Axis(2), Graph, 0)
 
         Call PlotFormFactory.BuildExtraLines(SPT.NumExtraLines, SPT.ExtraLines, SPT.ExtraLineAddEnds, SPT.GridLine1(0), SPT.GridLine2(0), SPT.GridLine1(1), SPT.GridLine2(1))
 

@@ -969,10 +969,10 @@ Friend Module DendrogramRenderer
                 Dim Comment As String = ""
                 '  Label Grid Lines, Set line styles and widths
                 '
-                AxisHelper.LabelGridLines(Dendro.Axis(Dendro.Meta.LoNum), G, 0.0#)
-                AxisHelper.LabelGridLines(Dendro.Axis(Dendro.Meta.HiNum), G, 0.0#)
-                AxisHelper.LabelGridLines(Dendro.Axis(Dendro.Meta.LowGroup), G, 0.0#)
-                AxisHelper.LabelGridLines(Dendro.Axis(Dendro.Meta.HighGroup), G, 0.0#)
+                ForestPlotRenderer.MeasureAxisLabels(Dendro.Axis(Dendro.Meta.LoNum), G, 0.0#)
+                ForestPlotRenderer.MeasureAxisLabels(Dendro.Axis(Dendro.Meta.HiNum), G, 0.0#)
+                ForestPlotRenderer.MeasureAxisLabels(Dendro.Axis(Dendro.Meta.LowGroup), G, 0.0#)
+                ForestPlotRenderer.MeasureAxisLabels(Dendro.Axis(Dendro.Meta.HighGroup), G, 0.0#)
 
                 '    Define Extra Lines
                 '

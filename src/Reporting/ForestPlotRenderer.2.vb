@@ -455,8 +455,8 @@ Partial Module ForestPlotRenderer
                 plot.Meta.Max(yIndex) = plot.Axis(plot.Meta.LoNum).Ref.Maximum
                 plot.Meta.Min(yIndex) = plot.Axis(plot.Meta.LoNum).Ref.Minimum
                 workText = ""
-                AxisHelper.MeasureTickLabels(plot.Axis(plot.Meta.LoNum), gr, 0.0R)
-                AxisHelper.MeasureTickLabels(plot.Axis(plot.Meta.HiNum), gr, 0.0R)
+                ForestPlotRenderer.MeasureAxisLabels(plot.Axis(plot.Meta.LoNum), gr, 0.0R)
+                ForestPlotRenderer.MeasureAxisLabels(plot.Axis(plot.Meta.HiNum), gr, 0.0R)
                 MeasureAxisLabels(plot.Axis(plot.Meta.LowGroup), gr, 0.0R)
                 MeasureAxisLabels(plot.Axis(plot.Meta.HighGroup), gr, 0.0R)
                 PlotFormFactory.BuildExtraLines(plot.NumExtraLines, plot.ExtraLines, plot.ExtraLineAddEnds, plot.GridLine1(0), plot.GridLine2(0), plot.GridLine1(1), plot.GridLine2(1))

@@ -319,8 +319,8 @@ Partial Module HistogramAxis
 					Exit Sub
 				End If
 
-				AxisHelper.SetWorldAxis(Histo.Axis(0), G, 0.0#)
-				AxisHelper.SetWorldAxis(Histo.Axis(1), G, 0.0#)
+				ForestPlotRenderer.MeasureAxisLabels(Histo.Axis(0), G, 0.0#)
+				ForestPlotRenderer.MeasureAxisLabels(Histo.Axis(1), G, 0.0#)
 
 				'Meta and HP
 				LayoutAxisLabels(Histo.Axis(3), Histo.HistoParameters, G)

@@ -416,10 +416,10 @@ Namespace Reporting
                             Next
                         Next
                     End If
-                    AxisHelper.MeasureAxis(plot.Axis(0), gr, 0)
-                    AxisHelper.MeasureAxis(plot.Axis(1), gr, 0)
-                    AxisHelper.MeasureAxis(plot.Axis(3), gr, 0)
-                    AxisHelper.MeasureAxis(plot.Axis(2), gr, 0)
+                    ForestPlotRenderer.MeasureAxisLabels(plot.Axis(0), gr, 0)
+                    ForestPlotRenderer.MeasureAxisLabels(plot.Axis(1), gr, 0)
+                    ForestPlotRenderer.MeasureAxisLabels(plot.Axis(3), gr, 0)
+                    ForestPlotRenderer.MeasureAxisLabels(plot.Axis(2), gr, 0)
                     PlotFormFactory.BuildExtraLines(plot.NumExtraLines, plot.ExtraLines, plot.ExtraLineAddEnds, plot.GridLine1(0), plot.GridLine2(0), plot.GridLine1(1), plot.GridLine2(1))
 
                     For groupIndex = 1 To maxGroups
@@ -474,7 +474,7 @@ Namespace Reporting
                                 plot.AtRiskTable.TempAxis.Ref.MinPlot = plot.Axis(3).Ref.Minimum
                                 plot.AtRiskTable.TempAxis.Ref.MaxPlot = plot.Axis(3).Ref.Maximum
                                 PlotRenderer3.ComputeAxisRange(plot.AtRiskTable.TempAxis)
-                                AxisHelper.MeasureAxis(plot.AtRiskTable.TempAxis, gr, 0)
+                                ForestPlotRenderer.MeasureAxisLabels(plot.AtRiskTable.TempAxis, gr, 0)
                             End If
 
                             ' Group headings appear only when ShowGroupHeading is 1 and either

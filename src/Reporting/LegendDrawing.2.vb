@@ -471,10 +471,10 @@ Namespace Reporting
                     bp.Box.XMin = bp.Axis(bp.Meta.LowGroup).Ref.Minimum
                     bp.Box.XMax = bp.Axis(bp.Meta.LowGroup).Ref.Maximum
 
-                    AxisHelper.SetTickMarkValue(bp.Axis(bp.Meta.LoNum), gr, 0.0)
-                    AxisHelper.SetTickMarkValue(bp.Axis(bp.Meta.HiNum), gr, 0.0)
-                    AxisHelper.SetTickMarkValue(bp.Axis(bp.Meta.LowGroup), gr, 0.0)
-                    AxisHelper.SetTickMarkValue(bp.Axis(bp.Meta.HighGroup), gr, 0.0)
+                    ForestPlotRenderer.MeasureAxisLabels(bp.Axis(bp.Meta.LoNum), gr, 0.0)
+                    ForestPlotRenderer.MeasureAxisLabels(bp.Axis(bp.Meta.HiNum), gr, 0.0)
+                    ForestPlotRenderer.MeasureAxisLabels(bp.Axis(bp.Meta.LowGroup), gr, 0.0)
+                    ForestPlotRenderer.MeasureAxisLabels(bp.Axis(bp.Meta.HighGroup), gr, 0.0)
 
                     PlotFormFactory.BuildExtraLines(bp.NumExtraLines, bp.ExtraLines, bp.ExtraLineAddEnds, bp.GridLine1(0), bp.GridLine2(0), bp.GridLine1(1), bp.GridLine2(1))
 

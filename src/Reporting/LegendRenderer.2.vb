@@ -411,10 +411,10 @@ Namespace Reporting
 					Gr.Box.YMax = Gr.Axis(Gr.Meta.LoNum).Ref.Maximum
 					Gr.Box.XMin = Gr.Axis(Gr.Meta.LowGroup).Ref.Minimum
 					Gr.Box.XMax = Gr.Axis(Gr.Meta.LowGroup).Ref.Maximum
-					AxisHelper.SetAxisTickParms(Gr.Axis(Gr.Meta.LoNum), Gph, 0)
-					AxisHelper.SetAxisTickParms(Gr.Axis(Gr.Meta.HiNum), Gph, 0)
-					AxisHelper.SetAxisTickParms(Gr.Axis(Gr.Meta.LowGroup), Gph, 0)
-					AxisHelper.SetAxisTickParms(Gr.Axis(Gr.Meta.HighGroup), Gph, 0)
+					ForestPlotRenderer.MeasureAxisLabels(Gr.Axis(Gr.Meta.LoNum), Gph, 0)
+					ForestPlotRenderer.MeasureAxisLabels(Gr.Axis(Gr.Meta.HiNum), Gph, 0)
+					ForestPlotRenderer.MeasureAxisLabels(Gr.Axis(Gr.Meta.LowGroup), Gph, 0)
+					ForestPlotRenderer.MeasureAxisLabels(Gr.Axis(Gr.Meta.HighGroup), Gph, 0)
 
 					Call PlotFormFactory.BuildExtraLines(Gr.NumExtraLines, Gr.ExtraLines, Gr.ExtraLineAddEnds, Gr.GridLine1(0), Gr.GridLine2(0), Gr.GridLine1(1), Gr.GridLine2(1))
 

@@ -357,10 +357,10 @@ Partial Module MosaicPlotting
                 MP.Meta.Min(m) = MP.Axis(MP.Meta.LoNum).Ref.Minimum
 
                 'Plot secondary and optional gridlines
-                AxisHelper.DrawGridLines(MP.Axis(MP.Meta.LoNum), Gr, 0)
-                AxisHelper.DrawGridLines(MP.Axis(MP.Meta.HiNum), Gr, 0)
-                AxisHelper.DrawGridLines(MP.Axis(MP.Meta.LowGroup), Gr, 0)
-                AxisHelper.DrawGridLines(MP.Axis(MP.Meta.HighGroup), Gr, 0)
+                ForestPlotRenderer.MeasureAxisLabels(MP.Axis(MP.Meta.LoNum), Gr, 0)
+                ForestPlotRenderer.MeasureAxisLabels(MP.Axis(MP.Meta.HiNum), Gr, 0)
+                ForestPlotRenderer.MeasureAxisLabels(MP.Axis(MP.Meta.LowGroup), Gr, 0)
+                ForestPlotRenderer.MeasureAxisLabels(MP.Axis(MP.Meta.HighGroup), Gr, 0)
                 'Plot extra data lines
                 PlotFormFactory.BuildExtraLines(MP.NumExtraLines, MP.ExtraLines, MP.ExtraLineAddEnds, MP.GridLine1(0), MP.GridLine2(0), MP.GridLine1(1), MP.GridLine2(1))
 

@@ -340,10 +340,10 @@ Partial Module MosaicPlotting
 				Mos.Meta.Min(iY) = Mos.Axis(Mos.Meta.LoNum).Ref.Minimum
 
 				'Draw the axes one at a time
-				Call AxisHelper.PlotAxis(Mos.Axis(Mos.Meta.LoNum), G1, 0)
-				Call AxisHelper.PlotAxis(Mos.Axis(Mos.Meta.HiNum), G1, 0)
-				Call AxisHelper.PlotAxis(Mos.Axis(Mos.Meta.LowGroup), G1, 0)
-				Call AxisHelper.PlotAxis(Mos.Axis(Mos.Meta.HighGroup), G1, 0)
+				Call ForestPlotRenderer.MeasureAxisLabels(Mos.Axis(Mos.Meta.LoNum), G1, 0)
+				Call ForestPlotRenderer.MeasureAxisLabels(Mos.Axis(Mos.Meta.HiNum), G1, 0)
+				Call ForestPlotRenderer.MeasureAxisLabels(Mos.Axis(Mos.Meta.LowGroup), G1, 0)
+				Call ForestPlotRenderer.MeasureAxisLabels(Mos.Axis(Mos.Meta.HighGroup), G1, 0)
 
 				'Make the grid lines
 				Call PlotFormFactory.BuildExtraLines(Mos.NumExtraLines, Mos.ExtraLines, Mos.ExtraLineAddEnds, Mos.GridLine1(Bottom), Mos.GridLine2(Bottom), Mos.GridLine1(Top), Mos.GridLine2(Top))

@@ -400,10 +400,10 @@ Partial Module MosaicPlotting
                 e.Meta.Min(iy) = e.Axis(e.Meta.LoNum).Ref.Minimum
 
                 'Axis at 0
-                AxisHelper.PositionAxis(e.Axis(e.Meta.LoNum), g1, 0)
-                AxisHelper.PositionAxis(e.Axis(e.Meta.HiNum), g1, 0)
-                AxisHelper.PositionAxis(e.Axis(e.Meta.LowGroup), g1, 0)
-                AxisHelper.PositionAxis(e.Axis(e.Meta.HighGroup), g1, 0)
+                ForestPlotRenderer.MeasureAxisLabels(e.Axis(e.Meta.LoNum), g1, 0)
+                ForestPlotRenderer.MeasureAxisLabels(e.Axis(e.Meta.HiNum), g1, 0)
+                ForestPlotRenderer.MeasureAxisLabels(e.Axis(e.Meta.LowGroup), g1, 0)
+                ForestPlotRenderer.MeasureAxisLabels(e.Axis(e.Meta.HighGroup), g1, 0)
 
 
                 PlotFormFactory.BuildExtraLines(e.NumExtraLines, e.ExtraLines, e.ExtraLineAddEnds, e.GridLine1(0), e.GridLine2(0), e.GridLine1(1), e.GridLine2(1))

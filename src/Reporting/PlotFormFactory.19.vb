@@ -1233,10 +1233,10 @@ Namespace Reporting
                     PL.Meta.Max(PL.Meta.YAxisIndex) = PL.Axis(0).Ref.Maximum
                     PL.Meta.Min(PL.Meta.YAxisIndex) = PL.Axis(0).Ref.Minimum
 
-                    AxisHelper.MeasureAxis(PL.Axis(0), Gr, 0.0)
-                    AxisHelper.MeasureAxis(PL.Axis(1), Gr, 0.0)
-                    AxisHelper.MeasureAxis(PL.Axis(3), Gr, 0.0)
-                    AxisHelper.MeasureAxis(PL.Axis(2), Gr, 0.0)
+                    ForestPlotRenderer.MeasureAxisLabels(PL.Axis(0), Gr, 0.0)
+                    ForestPlotRenderer.MeasureAxisLabels(PL.Axis(1), Gr, 0.0)
+                    ForestPlotRenderer.MeasureAxisLabels(PL.Axis(3), Gr, 0.0)
+                    ForestPlotRenderer.MeasureAxisLabels(PL.Axis(2), Gr, 0.0)
 
                     BuildExtraLines(PL.NumExtraLines, PL.ExtraLines, PL.ExtraLineAddEnds, PL.GridLine1(0), PL.GridLine2(0), PL.GridLine1(1), PL.GridLine2(1))
 

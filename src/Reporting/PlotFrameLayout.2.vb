@@ -645,10 +645,10 @@ Partial Module PlotFrameLayout
 				plot.Meta.Max(plot.Meta.YAxisIndex) = plot.Axis(0).Ref.Maximum
 				plot.Meta.Min(plot.Meta.YAxisIndex) = plot.Axis(0).Ref.Minimum
 
-				AxisHelper.MeasureAxisText(plot.Axis(0), gr, 0)
-				AxisHelper.MeasureAxisText(plot.Axis(1), gr, 0)
-				AxisHelper.MeasureAxisText(plot.Axis(3), gr, 0)
-				AxisHelper.MeasureAxisText(plot.Axis(2), gr, 0)
+				ForestPlotRenderer.MeasureAxisLabels(plot.Axis(0), gr, 0)
+				ForestPlotRenderer.MeasureAxisLabels(plot.Axis(1), gr, 0)
+				ForestPlotRenderer.MeasureAxisLabels(plot.Axis(3), gr, 0)
+				ForestPlotRenderer.MeasureAxisLabels(plot.Axis(2), gr, 0)
 
 				' Built before CountVisibleLines reads ExtraLines.
 				PlotFormFactory.BuildExtraLines(plot.NumExtraLines, plot.ExtraLines, plot.ExtraLineAddEnds, plot.GridLine1(0), plot.GridLine2(0), plot.GridLine1(1), plot.GridLine2(1))

@@ -1016,10 +1016,10 @@ Partial Module PlotLayout
                 BA.Meta.Max(BA.Meta.YAxisIndex) = BA.Axis(0).Ref.Maximum
                 BA.Meta.Min(BA.Meta.YAxisIndex) = BA.Axis(0).Ref.Minimum
 
-                AxisHelper.PlotAxisDefault(BA.Axis(0), g1, 0.0#)
-                AxisHelper.PlotAxisDefault(BA.Axis(1), g1, 0.0#)
-                AxisHelper.PlotAxisDefault(BA.Axis(3), g1, 0.0#)
-                AxisHelper.PlotAxisDefault(BA.Axis(2), g1, 0.0#)
+                ForestPlotRenderer.MeasureAxisLabels(BA.Axis(0), g1, 0.0#)
+                ForestPlotRenderer.MeasureAxisLabels(BA.Axis(1), g1, 0.0#)
+                ForestPlotRenderer.MeasureAxisLabels(BA.Axis(3), g1, 0.0#)
+                ForestPlotRenderer.MeasureAxisLabels(BA.Axis(2), g1, 0.0#)
 
                 ' Set and draw legend
                 ' -------------------

@@ -810,10 +810,10 @@ Namespace Reporting
                     PlotRenderer3.ComputeAxisRange(plot.Axis(0)) : PlotRenderer3.ComputeAxisRange(plot.Axis(1))
                     ' Meta keeps the Y limits the same way.
                     plot.Meta.Max(plot.Meta.YAxisIndex) = plot.Axis(0).Ref.Maximum : plot.Meta.Min(plot.Meta.YAxisIndex) = plot.Axis(0).Ref.Minimum
-                    AxisHelper.TickCalc(plot.Axis(0), gr, 0.0)
-                    AxisHelper.TickCalc(plot.Axis(1), gr, 0.0)
-                    AxisHelper.TickCalc(plot.Axis(3), gr, 0.0)
-                    AxisHelper.TickCalc(plot.Axis(2), gr, 0.0)
+                    ForestPlotRenderer.MeasureAxisLabels(plot.Axis(0), gr, 0.0)
+                    ForestPlotRenderer.MeasureAxisLabels(plot.Axis(1), gr, 0.0)
+                    ForestPlotRenderer.MeasureAxisLabels(plot.Axis(3), gr, 0.0)
+                    ForestPlotRenderer.MeasureAxisLabels(plot.Axis(2), gr, 0.0)
                     PlotFormFactory.BuildExtraLines(plot.NumExtraLines, plot.ExtraLines, plot.ExtraLineAddEnds, plot.GridLine1(0), plot.GridLine2(0), plot.GridLine1(1), plot.GridLine2(1))
                     'Set up the Legend
                     showLineLegend = False

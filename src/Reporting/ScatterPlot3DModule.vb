@@ -1887,11 +1887,11 @@ Module ScatterPlot3DModule
       PlotRenderer3.ComputeAxisRange(plt3dType.Axis(1))
       PlotRenderer3.ComputeAxisRange(plt3dType.Axis(4))
 
-      AxisHelper.SetMinorFlags(plt3dType.Axis(2), G1, 0.0#)
-      AxisHelper.SetMinorFlags(plt3dType.Axis(3), G1, 0.0#)
-      AxisHelper.SetMinorFlags(plt3dType.Axis(0), G1, 0.0#)
-      AxisHelper.SetMinorFlags(plt3dType.Axis(1), G1, 0.0#)
-      AxisHelper.SetMinorFlags(plt3dType.Axis(4), G1, 0.0#)
+      ForestPlotRenderer.MeasureAxisLabels(plt3dType.Axis(2), G1, 0.0#)
+      ForestPlotRenderer.MeasureAxisLabels(plt3dType.Axis(3), G1, 0.0#)
+      ForestPlotRenderer.MeasureAxisLabels(plt3dType.Axis(0), G1, 0.0#)
+      ForestPlotRenderer.MeasureAxisLabels(plt3dType.Axis(1), G1, 0.0#)
+      ForestPlotRenderer.MeasureAxisLabels(plt3dType.Axis(4), G1, 0.0#)
       ' Both branches show every named group. They differ only in the group count passed to
       ' UpdateGroupLegendVisibility: all named groups when IndPlots is 0, and one otherwise.
       If plt3dData.Params.IndPlots = 0 Then

@@ -1138,11 +1138,11 @@ Namespace Reporting
             PlotRenderer3.ComputeAxisRange(e.Axis(3))
             PlotRenderer3.ComputeAxisRange(e.Axis(2))
             PlotRenderer3.ComputeAxisRange(e.Axis(4))
-            AxisHelper.AxisSetVals(e.Axis(2), Gfx, 0.0#)
-            AxisHelper.AxisSetVals(e.Axis(3), Gfx, 0.0#)
-            AxisHelper.AxisSetVals(e.Axis(0), Gfx, 0.0#)
-            AxisHelper.AxisSetVals(e.Axis(1), Gfx, 0.0#)
-            AxisHelper.AxisSetVals(e.Axis(4), Gfx, 0.0#)
+            ForestPlotRenderer.MeasureAxisLabels(e.Axis(2), Gfx, 0.0#)
+            ForestPlotRenderer.MeasureAxisLabels(e.Axis(3), Gfx, 0.0#)
+            ForestPlotRenderer.MeasureAxisLabels(e.Axis(0), Gfx, 0.0#)
+            ForestPlotRenderer.MeasureAxisLabels(e.Axis(1), Gfx, 0.0#)
+            ForestPlotRenderer.MeasureAxisLabels(e.Axis(4), Gfx, 0.0#)
 
             ' ZRange takes the grid extent from the axes' Ref.Minimum and Ref.Maximum, so it runs
             ' after the axis range steps above.
