@@ -455,23 +455,23 @@ Partial Module CurveModels
                         .LineBaselines(I) = TempX
                         Select Case SPIT.ScatterParms.CurveFit.FPT.RoutineSet
                           Case = 0
-                            Call EvaluateModel(TranX, SPIT.ScatterParms.CF.FPT.ModelType, SPIT.ScatterParms.CG(iGroup), ResidY)
-                            ResidY = FitRoutines.BackTransformY(SPIT.ScatterParms.CF.FPT.YTransNo, ResidY)
-                            If SPIT.ScatterParms.CF.Bias <> 0 Then
-                              ResidY = FitRoutines.ApplyBiasTransform(SPIT.ScatterParms.CF.FPT.YTransNo, ResidY, SPIT.ScatterParms.CG(iGroup).Sgm2, SPIT.ScatterParms.CG(iGroup).LogSgm2)
+                            Call EvaluateModel(TranX, SPIT.ScatterParms.CurveFit.FPT.ModelType, SPIT.ScatterParms.CG(iGroup), ResidY)
+                            ResidY = FitRoutines.BackTransformY(SPIT.ScatterParms.CurveFit.FPT.YTransNo, ResidY)
+                            If SPIT.ScatterParms.CurveFit.Bias <> 0 Then
+                              ResidY = FitRoutines.ApplyBiasTransform(SPIT.ScatterParms.CurveFit.FPT.YTransNo, ResidY, SPIT.ScatterParms.CG(iGroup).Sgm2, SPIT.ScatterParms.CG(iGroup).LogSgm2)
                             End If
                             .GlyphAdvances(I) = SUB_Group.Runs(0).Entries(iGroup).GlyphAdvances(I)
                             .GlyphOffsets(I) = ResidY
                           Case = 2
-                            Call ComputeFitValues(PI, SPIT.ScatterParms.CF)
+                            Call ComputeFitValues(PI, SPIT.ScatterParms.CurveFit)
                             .GlyphAdvances(I) = SUB_Group.Runs(0).Entries(iGroup).GlyphAdvances(I)
                             .GlyphOffsets(I) = PI.FVal
                           Case = 1
-                            Call ComputeStandardErrorBounds(PI, SPIT.ScatterParms.CF)
+                            Call ComputeStandardErrorBounds(PI, SPIT.ScatterParms.CurveFit)
                             .GlyphAdvances(I) = SUB_Group.Runs(0).Entries(iGroup).GlyphAdvances(I)
                             .GlyphOffsets(I) = PI.FVal
                           Case = 3
-                            Call ComputeConfidenceBounds(PI, SPIT.ScatterParms.CF)
+                            Call ComputeConfidenceBounds(PI, SPIT.ScatterParms.CurveFit)
                             .GlyphAdvances(I) = SUB_Group.Runs(0).Entries(iGroup).GlyphAdvances(I)
                             .GlyphOffsets(I) = PI.FVal
                         End Select
@@ -479,20 +479,20 @@ Partial Module CurveModels
                         .LineBaselines(I) = TempX
                         Select Case SPIT.ScatterParms.CurveFit.FPT.RoutineSet
                           Case = 0
-                            Call EvaluateModel(TempX, SPIT.ScatterParms.CF.FPT.ModelType, SPIT.ScatterParms.CG(iGroup), ResidY)
+                            Call EvaluateModel(TempX, SPIT.ScatterParms.CurveFit.FPT.ModelType, SPIT.ScatterParms.CG(iGroup), ResidY)
                             .LineBaselines(I) = TempX
                             .GlyphAdvances(I) = SUB_Group.Runs(0).Entries(iGroup).GlyphAdvances(I)
                             .GlyphOffsets(I) = ResidY
                           Case = 2
-                            Call ComputeFitValues(PI, SPIT.ScatterParms.CF)
+                            Call ComputeFitValues(PI, SPIT.ScatterParms.CurveFit)
                             .GlyphAdvances(I) = SUB_Group.Runs(0).Entries(iGroup).GlyphAdvances(I)
                             .GlyphOffsets(I) = PI.FVal
                           Case = 1
-                            Call ComputeStandardErrorBounds(PI, SPIT.ScatterParms.CF)
+                            Call ComputeStandardErrorBounds(PI, SPIT.ScatterParms.CurveFit)
                             .GlyphAdvances(I) = SUB_Group.Runs(0).Entries(iGroup).GlyphAdvances(I)
                             .GlyphOffsets(I) = PI.YTran
                           Case = 3
-                            Call ComputeConfidenceBounds(PI, SPIT.ScatterParms.CF)
+                            Call ComputeConfidenceBounds(PI, SPIT.ScatterParms.CurveFit)
                             .GlyphAdvances(I) = SUB_Group.Runs(0).Entries(iGroup).GlyphAdvances(I)
                             .GlyphOffsets(I) = PI.YTran
                         End Select
@@ -635,7 +635,7 @@ Partial Module CurveModels
                       If SPT.GroupCount(iGroup2) > 0 Then
                         Select Case SPIT.ScatterParms.CurveFit.FPT.RoutineSet
                           Case = 0
-                            Call FitRoutines.UpdatePlotPoint(iGroup2, 1, PIL.XTran, PIL, SPIT.ScatterParms.CF, SPIT.ScatterParms.CG(iGroup2))
+                            Call FitRoutines.UpdatePlotPoint(iGroup2, 1, PIL.XTran, PIL, SPIT.ScatterParms.CurveFit, SPIT.ScatterParms.CG(iGroup2))
                             With SUB_Group.Runs(SPT.RegLine.ID).Entries(iGroup2)
                               .LineBaselines(I) = PIL.XVal
                               .GlyphAdvances(I) = PIL.P_V(iGroup2).Yhat
@@ -646,7 +646,7 @@ Partial Module CurveModels
                               .GlyphOffsets(I) = PIL.P_V(iGroup2).UCL
                             End With
                           Case = 2
-                            Call ComputeFitValues(PIL, SPIT.ScatterParms.CF)
+                            Call ComputeFitValues(PIL, SPIT.ScatterParms.CurveFit)
                             With SUB_Group.Runs(SPT.RegLine.ID).Entries(iGroup2)
                               .LineBaselines(I) = PIL.XVal
                               .GlyphAdvances(I) = PIL.YRaw
@@ -657,7 +657,7 @@ Partial Module CurveModels
                               .GlyphOffsets(I) = PIL.UPL
                             End With
                           Case = 1
-                            Call ComputeStandardErrorBounds(PIL, SPIT.ScatterParms.CF)
+                            Call ComputeStandardErrorBounds(PIL, SPIT.ScatterParms.CurveFit)
                             With SUB_Group.Runs(SPT.RegLine.ID).Entries(iGroup2)
                               .LineBaselines(I) = PIL.XVal
                               .GlyphAdvances(I) = PIL.YRaw
@@ -668,7 +668,7 @@ Partial Module CurveModels
                               .GlyphOffsets(I) = PIL.UPL
                             End With
                           Case = 3
-                            Call ComputeConfidenceBounds(PIL, SPIT.ScatterParms.CF)
+                            Call ComputeConfidenceBounds(PIL, SPIT.ScatterParms.CurveFit)
                             With SUB_Group.Runs(SPT.RegLine.ID).Entries(iGroup2)
                               .LineBaselines(I) = PIL.XVal
                               .GlyphAdvances(I) = PIL.YRaw
@@ -687,7 +687,7 @@ Partial Module CurveModels
                       If SPT.GroupCount(iGroup) > 0 Then
                         Select Case SPIT.ScatterParms.CurveFit.FPT.RoutineSet
                           Case = 0
-                            Call FitRoutines.UpdatePlotPoint(iGroup, 1, PIL.XVal, PIL, SPIT.ScatterParms.CF, SPIT.ScatterParms.CG(iGroup))
+                            Call FitRoutines.UpdatePlotPoint(iGroup, 1, PIL.XVal, PIL, SPIT.ScatterParms.CurveFit, SPIT.ScatterParms.CG(iGroup))
                             With SUB_Group.Runs(SPT.RegLine.ID).Entries(iGroup)
                               .LineBaselines(I) = PIL.XVal
                               .GlyphAdvances(I) = PIL.P_V(iGroup).Yhat
@@ -699,7 +699,7 @@ Partial Module CurveModels
                             End With
                           Case = 2
                             PIL.XTran = PIL.XVal
-                            Call ComputeFitValues(PIL, SPIT.ScatterParms.CF)
+                            Call ComputeFitValues(PIL, SPIT.ScatterParms.CurveFit)
                             With SUB_Group.Runs(SPT.RegLine.ID).Entries(iGroup)
                               .LineBaselines(I) = PIL.XVal
                               .GlyphAdvances(I) = PIL.FVal
@@ -711,7 +711,7 @@ Partial Module CurveModels
                             End With
                           Case = 1
                             PIL.XTran = PIL.XVal
-                            Call ComputeStandardErrorBounds(PIL, SPIT.ScatterParms.CF)
+                            Call ComputeStandardErrorBounds(PIL, SPIT.ScatterParms.CurveFit)
                             With SUB_Group.Runs(SPT.RegLine.ID).Entries(iGroup)
                               .LineBaselines(I) = PIL.XVal
                               .GlyphAdvances(I) = PIL.FVal
@@ -723,7 +723,7 @@ Partial Module CurveModels
                             End With
                           Case = 3
                             PIL.XTran = PIL.XVal
-                            Call ComputeConfidenceBounds(PIL, SPIT.ScatterParms.CF)
+                            Call ComputeConfidenceBounds(PIL, SPIT.ScatterParms.CurveFit)
                             With SUB_Group.Runs(SPT.RegLine.ID).Entries(iGroup)
                               .LineBaselines(I) = PIL.XVal
                               .GlyphAdvances(I) = PIL.FVal
