@@ -361,10 +361,10 @@ Partial Public NotInheritable Class ContourPlotFrm
                     ' flag and recalculates no limits itself. The flag is set before the binding,
                     ' and the same applies to the Y and Z integer-only boxes.
                     _dataLimitsChanged = 1
-                    Reporting.PlotRenderer3.BindCheckState(CheckBoxA, ContourPlot.DataLimits.XIntsOnly)
+                    Reporting.PlotRenderer3.SetFlagFromCheckBox(CheckBoxA, ContourPlot.DataLimits.XIntsOnly)
                 Case CheckBoxB.Name
                     _dataLimitsChanged = 1
-                    Reporting.PlotRenderer3.BindCheckState(CheckBoxB, ContourPlot.DataLimits.YIntsOnly)
+                    Reporting.PlotRenderer3.SetFlagFromCheckBox(CheckBoxB, ContourPlot.DataLimits.YIntsOnly)
                 Case CheckBoxFour.Name
                     _dataLimitsChanged = 1
                     Reporting.PlotRenderer3.SetFlagFromCheckBox(CheckBoxFour, ContourPlot.DataLimits.ZIntsOnly)
