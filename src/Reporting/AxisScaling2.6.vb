@@ -423,7 +423,7 @@ Partial Module AxisScaling2
 							Verty = CInt(.Legend.Top + .Legend.MarginInside(2) + .Legend.THeightTitle + .Legend.SpacingBefore + .Legend.Entry(.Legend.EntryId).Vert)
 							If .Legend.SymbolLabels(j).CustomTitle = 1 Then
 								Dim cWidth As Single = .Legend.Entry(.Legend.EntryId).WidthEntry : Dim cHortTitle As Single = .Legend.Left + .Legend.MarginInside(0) + .Legend.Entry(.Legend.EntryId).HortSymbol
-								PlotFormFactory.DrawText(ts2, cWidth, H, cHortTitle, Verty, 1, g) : If .Legend.Orientation = 0 Then Verty = CInt(Verty + H)
+								PlotFormFactory.DrawTextLine(ts2, cWidth, H, cHortTitle, Verty, 1, g) : If .Legend.Orientation = 0 Then Verty = CInt(Verty + H)
 							End If
 
 							If .Legend.Orientation = 1 Then Verty = CInt(Verty + .Legend.Entry(.Legend.EntryId).MaxTitleHeight)
@@ -440,7 +440,7 @@ Partial Module AxisScaling2
 							If HLText < .Legend.MaxTHeight Then
 								Dim adjx As Single = Math.Abs(.Legend.MaxTHeight - HLText) : cHortText = CSng(cHortText + adjx * 0.15)
 							End If
-							PlotFormFactory.DrawText(ts, WLText, tp, cHortText, cVertSymbol, 1, g)
+							PlotFormFactory.DrawTextLine(ts, WLText, tp, cHortText, cVertSymbol, 1, g)
 							AxisHelper.DrawSymbol(STemp, cHortSymbol, adjYOverride, g)
 					End Select
 

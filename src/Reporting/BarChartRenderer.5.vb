@@ -312,7 +312,7 @@ Partial Module BarChartRenderer
                         If legend.GroupLabels(groupIndex).CustomTitle = 1 Then
                             entryWidth = legend.Entry(legend.EntryId).WidthEntry
                             titleX = legend.Left + legend.MarginInside(0) + legend.Entry(legend.EntryId).HortSymbol
-                            Call PlotFormFactory.DrawText(titleText, entryWidth, titleHeight, titleX, entryTop, 1, gr)
+                            Call PlotFormFactory.DrawTextLine(titleText, entryWidth, titleHeight, titleX, entryTop, 1, gr)
                             If legend.Orientation = 0 Then
                                 entryTop = CInt(entryTop + titleHeight)
                             End If
@@ -337,7 +337,7 @@ Partial Module BarChartRenderer
                             ' difference.
                             textX = CSng(textX + textHeightDiff * 0.15)
                         End If
-                        Call PlotFormFactory.DrawText(labelText, textWidth, entryHeight, textX, textY, 1, gr)
+                        Call PlotFormFactory.DrawTextLine(labelText, textWidth, entryHeight, textX, textY, 1, gr)
                         If legend.GLabSymDisplayType <> 2 Then
                             AxisHelper.DrawSymbol(symbol, symX, symY, gr)
                         End If

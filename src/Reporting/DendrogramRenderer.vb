@@ -2129,7 +2129,7 @@ Friend Module DendrogramRenderer
                                 'Line up left side of title with first symbol position
                                 Dim EntryWidth As Single = Dendro.Legend.Entry(Dendro.Legend.EntryId).WidthEntry
                                 Dim HortPos As Single = Dendro.Legend.Left + Dendro.Legend.MarginInside(0) + Dendro.Legend.Entry(Dendro.Legend.EntryId).HortSymbol
-                                PlotFormFactory.DrawText(TitleTemp, EntryWidth, Height, CInt(HortPos), TopLine, 1, G)
+                                PlotFormFactory.DrawTextLine(TitleTemp, EntryWidth, Height, CInt(HortPos), TopLine, 1, G)
                                 If Dendro.Legend.Orientation = 0 Then TopLine = CInt(TopLine + Height)
                             End If
                             If Dendro.Legend.Orientation = 1 Then TopLine = CInt(TopLine + Dendro.Legend.Entry(Dendro.Legend.EntryId).MaxTitleHeight)
@@ -2149,7 +2149,7 @@ Friend Module DendrogramRenderer
                             End If
 
                             Dim Location As Integer = CInt(YPosText)
-                            PlotFormFactory.DrawText(Temp, TWidth, SpacingVert, Location, YPosDash, 1, G)
+                            PlotFormFactory.DrawTextLine(Temp, TWidth, SpacingVert, Location, YPosDash, 1, G)
                             AxisHelper.DrawSymbol(PtGroup, YPosSym, XPosDash, G)
                     End Select
 

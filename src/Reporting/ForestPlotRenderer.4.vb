@@ -294,7 +294,7 @@ Namespace Reporting
                                 If Lgnd.GroupLabels(Ndx).CustomTitle = 1 Then
                                     Wt = Lgnd.Entry(Lgnd.EntryId).WidthEntry
                                     X0 = Lgnd.Left + Lgnd.MarginInside(0) + Lgnd.Entry(Lgnd.EntryId).HortSymbol
-                                    Call PlotFormFactory.DrawText(TitleTxT, Wt, TitleH, CInt(X0), YTop, 1, grfx)
+                                    Call PlotFormFactory.DrawTextLine(TitleTxT, Wt, TitleH, CInt(X0), YTop, 1, grfx)
                                     ' In a horizontal legend the entry text sits below its own
                                     ' title.
                                     If Lgnd.Orientation = ZENDEZO.Enums._Orientation.Horizontal Then
@@ -329,7 +329,7 @@ Namespace Reporting
                                     X0 = CType(X0 + DiffPcnt * 0.15, Single)
                                 End If
 
-                                Call PlotFormFactory.DrawText(TxT, W, Spc, CInt(X0), Y0, 1, grfx)
+                                Call PlotFormFactory.DrawTextLine(TxT, W, Spc, CInt(X0), Y0, 1, grfx)
                                 ' Line-style entries draw only the text, with no symbol.
                                 If Lgnd.GLabSymDisplayType <> ZENDEZO.Enums._GLabSymDisplayType.AsALine Then
                                     Call AxisHelper.DrawSymbol(SymG, X, Y, grfx)

@@ -275,7 +275,7 @@ Namespace Reporting
                                         TitleEntryWidth = TemplateOption.Legend.Entry(TemplateOption.Legend.EntryId).WidthEntry
                                         XfromLeft = TemplateOption.Legend.Left + TemplateOption.Legend.MarginInside(0) + TemplateOption.Legend.Entry(TemplateOption.Legend.EntryId).HortSymbol
 
-                                        PlotFormFactory.DrawText(TitleText, TitleEntryWidth, TitleHeight, XfromLeft, YfromTop, TxAlign.Left, g)
+                                        PlotFormFactory.DrawTextLine(TitleText, TitleEntryWidth, TitleHeight, XfromLeft, YfromTop, TxAlign.Left, g)
                                         ' A vertical legend stacks the title above the line, so
                                         ' the line and text start below it.
                                         If (TemplateOption.Legend.Orientation = DisplayType.Vertical) Then
@@ -347,7 +347,7 @@ Namespace Reporting
                                     YText = YfromTop + System.Math.Abs(z - HeightText) / 2
                                     ' The text box is given the row increment as its height, not
                                     ' the measured text height.
-                                    PlotFormFactory.DrawText(TxT, WidthText, VerticalIncrement, XfromLeft, YText, TxAlign.Left, g)
+                                    PlotFormFactory.DrawTextLine(TxT, WidthText, VerticalIncrement, XfromLeft, YText, TxAlign.Left, g)
 
                             End Select
 
@@ -594,7 +594,7 @@ Namespace Reporting
                                                             TitleEntryWidth = TemplateOption.Legend.Entry(TemplateOption.Legend.EntryId).WidthEntry
                                                             XfromLeft = TemplateOption.Legend.Left + TemplateOption.Legend.MarginInside(0) + TemplateOption.Legend.Entry(TemplateOption.Legend.EntryId).HortSymbol
 
-                                                            PlotFormFactory.DrawText(TitleText, TitleEntryWidth, TitleHeight, XfromLeft, YfromTop, TxAlign.Left, g)
+                                                            PlotFormFactory.DrawTextLine(TitleText, TitleEntryWidth, TitleHeight, XfromLeft, YfromTop, TxAlign.Left, g)
                                                             If (TemplateOption.Legend.Orientation = DisplayType.Vertical) Then
                                                                 YfromTop = YfromTop + TitleHeight
                                                             End If
@@ -618,7 +618,7 @@ Namespace Reporting
                                                     ' The text is centred in the row height z.
                                                     YText = YfromTop + System.Math.Abs(z - HeightText) / 2
                                                     ' The text box height is the row increment.
-                                                    PlotFormFactory.DrawText(TxT, WidthText, VerticalIncrement, XfromLeft, YText, TxAlign.Left, g)
+                                                    PlotFormFactory.DrawTextLine(TxT, WidthText, VerticalIncrement, XfromLeft, YText, TxAlign.Left, g)
 
                                             End Select
 
@@ -916,7 +916,7 @@ Namespace Reporting
                                                             TitleEntryWidth = TemplateOption.Legend.Entry(TemplateOption.Legend.EntryId).WidthEntry
                                                             XfromLeft = TemplateOption.Legend.Left + TemplateOption.Legend.MarginInside(0) + TemplateOption.Legend.Entry(TemplateOption.Legend.EntryId).HortSymbol
 
-                                                            PlotFormFactory.DrawText(TitleText, TitleEntryWidth, TitleHeight, XfromLeft, YfromTop, TxAlign.Left, g)
+                                                            PlotFormFactory.DrawTextLine(TitleText, TitleEntryWidth, TitleHeight, XfromLeft, YfromTop, TxAlign.Left, g)
                                                             If (TemplateOption.Legend.Orientation = DisplayType.Vertical) Then
                                                                 YfromTop = YfromTop + TitleHeight
                                                             End If
@@ -960,7 +960,7 @@ Namespace Reporting
                                                     End If
                                                     ' As in the other modes, the text box is given the
                                                     ' row increment as its height.
-                                                    PlotFormFactory.DrawText(TxT, WidthText, VerticalIncrement, XfromLeft, YText, TxAlign.Left, g)
+                                                    PlotFormFactory.DrawTextLine(TxT, WidthText, VerticalIncrement, XfromLeft, YText, TxAlign.Left, g)
 
                                                     ' The symbol sits in the horizontal middle of the
                                                     ' symbol column, at the same height as LineCenter.

@@ -596,7 +596,7 @@ Partial Module KMPlotFileModule
                     ' Entry.Vert, plus 5% of the text height. For example, 400 + 4 + 20 + 6 + 30 =
                     ' 460, and a height of 18 adds CInt(0.9) = 1, giving 461.
                     textTop = CInt(CSng(plot.AtRiskTable.Table.Top + plot.AtRiskTable.Table.MarginInside(2) + plot.AtRiskTable.Table.THeightTitle + plot.AtRiskTable.Table.SpacingBefore + plot.AtRiskTable.Table.Entry(plot.AtRiskTable.Table.EntryId).Vert)) + CInt(textHeights(refIndex) * 0.05)
-                    PlotFormFactory.DrawText(textLine, textWidths(refIndex), textHeights(refIndex), plot.AtRiskTable.TempAxis.TickInfo.MajorPositions(refIndex).X + plot.AtRiskTable.Table.ShiftH, textTop, plot.AtRiskTable.TempAxis.WhichAxis, graphics)
+                    PlotFormFactory.DrawTextLine(textLine, textWidths(refIndex), textHeights(refIndex), plot.AtRiskTable.TempAxis.TickInfo.MajorPositions(refIndex).X + plot.AtRiskTable.Table.ShiftH, textTop, plot.AtRiskTable.TempAxis.WhichAxis, graphics)
                 Next
             End If
         Next

@@ -225,7 +225,7 @@ Partial Module LegendDrawing
                             If Legend.GroupLabels(Group).CustomTitle = 1 Then
                                 B1 = Legend.Entry(Legend.EntryId).WidthEntry
                                 A1 = Legend.Left + Legend.MarginInside(0) + Legend.Entry(Legend.EntryId).HortSymbol
-                                PlotFormFactory.DrawText(TitleAll, B1, TitleHeightAll, A1, EntryTop, 1, Graphic)
+                                PlotFormFactory.DrawTextLine(TitleAll, B1, TitleHeightAll, A1, EntryTop, 1, Graphic)
                                 ' Only Orientation 0 stacks the title above its own entry.
                                 ' Orientation 1 shifts every entry by MaxTitleHeight below, so
                                 ' entries without a title still line up.
@@ -252,7 +252,7 @@ Partial Module LegendDrawing
                                 DiffHeight = Math.Abs(Legend.MaxTHeight - S)
                                 A1 = A1 + DiffHeight * 0.15
                             End If
-                            PlotFormFactory.DrawText(TxTEntries, W, H, A1, TextTop, 1, Graphic)
+                            PlotFormFactory.DrawTextLine(TxTEntries, W, H, A1, TextTop, 1, Graphic)
                             If Legend.GLabSymDisplayType = 0 Then
                                 ' Paired symbols sit one radius above and one radius below the
                                 ' centre D1, so the pair stays centred.

@@ -343,7 +343,7 @@ Partial Module LegendDrawing
                                     TitleEndX = BPStruct.Legend.Entry(BPStruct.Legend.EntryId).WidthEntry
                                     TitleStartX = BPStruct.Legend.Left + BPStruct.Legend.MarginInside(0) _
                                                       + BPStruct.Legend.Entry(BPStruct.Legend.EntryId).HortSymbol
-                                    PlotFormFactory.DrawText(TitleStruct, TitleEndX, sngTitleHeight, CInt(TitleStartX), TextStartY, 1, g)
+                                    PlotFormFactory.DrawTextLine(TitleStruct, TitleEndX, sngTitleHeight, CInt(TitleStartX), TextStartY, 1, g)
 
                                     ' In orientation 0 a title pushes its own entry down by the
                                     ' title height. In orientation 1 every entry is pushed down by
@@ -389,7 +389,7 @@ Partial Module LegendDrawing
                                 ' text 20.
                                 TextStartYVar = CInt(TextStartY + Abs(HeightSymbol - sngStringHeight) / 2)
 
-                                PlotFormFactory.DrawText(TextStruct, sngStringWidth, EntryHeight, CInt(TextStartX), TextStartYVar, 1, g)
+                                PlotFormFactory.DrawTextLine(TextStruct, sngStringWidth, EntryHeight, CInt(TextStartX), TextStartYVar, 1, g)
 
                         End Select
 
@@ -723,7 +723,7 @@ Partial Module LegendDrawing
                                                         TitleStartX = BPStruct.Legend.Left + BPStruct.Legend.MarginInside(0) _
                                                                       + BPStruct.Legend.Entry(BPStruct.Legend.EntryId).HortSymbol
 
-                                                        PlotFormFactory.DrawText(TitleStruct, TitleEndX, sngTitleHeight, CInt(TitleStartX), TextStartY, 1, g)
+                                                        PlotFormFactory.DrawTextLine(TitleStruct, TitleEndX, sngTitleHeight, CInt(TitleStartX), TextStartY, 1, g)
 
                                                         If BPStruct.Legend.Orientation = 0 Then TextStartY = CInt(TextStartY + sngTitleHeight)
 
@@ -762,7 +762,7 @@ Partial Module LegendDrawing
                                                 Dim TextStartYVar As Integer
                                                 TextStartYVar = CInt(TextStartY + Abs(HeightSymbol - sngStringHeight) / 2)
 
-                                                PlotFormFactory.DrawText(TextStruct, sngStringWidth, GroupEntryHeight, CInt(TextStartX), TextStartYVar, 1, g)
+                                                PlotFormFactory.DrawTextLine(TextStruct, sngStringWidth, GroupEntryHeight, CInt(TextStartX), TextStartYVar, 1, g)
 
                                         End Select
 
@@ -1129,7 +1129,7 @@ Partial Module LegendDrawing
 
                                                     Dim TitleEndX As Single = BPStruct.Legend.Entry(BPStruct.Legend.EntryId).WidthEntry
                                                     Dim TitleStartX As Single = BPStruct.Legend.Left + BPStruct.Legend.MarginInside(0) + BPStruct.Legend.Entry(BPStruct.Legend.EntryId).HortSymbol
-                                                    PlotFormFactory.DrawText(TitleStruct, TitleEndX, sngTitleHeight, CInt(TitleStartX), TitleStartY, 1, g)
+                                                    PlotFormFactory.DrawTextLine(TitleStruct, TitleEndX, sngTitleHeight, CInt(TitleStartX), TitleStartY, 1, g)
 
                                                     If BPStruct.Legend.Orientation = 0 Then
                                                         TitleStartY = CInt(TitleStartY + sngTitleHeight)
@@ -1185,7 +1185,7 @@ Partial Module LegendDrawing
                                                     Dim diffHeights As Single = Abs(MaxEntryHeight - sngStringHeight)
                                                     intLineTop = CInt(intLineTop + diffHeights * 0.5)
                                                 End If
-                                                PlotFormFactory.DrawText(TextStruct, sngStringWidth, SymbolEntryHeight, CInt(TextStartX), intLineTop, 1, g)
+                                                PlotFormFactory.DrawTextLine(TextStruct, sngStringWidth, SymbolEntryHeight, CInt(TextStartX), intLineTop, 1, g)
 
                                                 ' The symbol is centred in the symbol column on the
                                                 ' same Y as the line, so it sits on the line's

@@ -368,7 +368,7 @@ Partial Module LegendDrawing
 						If legend.ValueLabels2(labelIndex).CustomTitle = 1 Then
 							titleEntryWidth = legend.Entry(legend.EntryId).WidthEntry
 							titleLeft = legend.Left + legend.MarginInside(0) + legend.Entry(legend.EntryId).HortSymbol
-							Call PlotFormFactory.DrawText(titleLine, titleEntryWidth, titleHeight, CInt(titleLeft), rowTop, 1, gr)
+							Call PlotFormFactory.DrawTextLine(titleLine, titleEntryWidth, titleHeight, CInt(titleLeft), rowTop, 1, gr)
 
 							' In orientation 0, the title sits above the line sample and text.
 							If legend.Orientation = 0 Then
@@ -410,7 +410,7 @@ Partial Module LegendDrawing
 							textTop = CInt(textTop + rowGap * 0.5)
 						End If
 
-						Call PlotFormFactory.DrawText(textLine, textWidth, entryHeight, CInt(textLeft), textTop, 1, gr)
+						Call PlotFormFactory.DrawTextLine(textLine, textWidth, entryHeight, CInt(textLeft), textTop, 1, gr)
 				End Select
 
 				Select Case legend.VertSpacingType

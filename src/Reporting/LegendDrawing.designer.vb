@@ -183,7 +183,7 @@ Partial Module LegendDrawing
 							If e.Legend.SymbolLabels(y).CustomTitle = 1 Then
 								cn = e.Legend.Entry(e.Legend.EntryId).WidthEntry
 								cm = CSng(e.Legend.Left + e.Legend.MarginInside(0) + e.Legend.Entry(e.Legend.EntryId).HortSymbol)
-								PlotFormFactory.DrawText(n, cn, o, CInt(cm), cl, 1, g)
+								PlotFormFactory.DrawTextLine(n, cn, o, CInt(cm), cl, 1, g)
 								If e.Legend.Orientation = 0 Then
 									cl = CInt(cl + o)
 								End If
@@ -203,7 +203,7 @@ Partial Module LegendDrawing
 								Dim cp As Single = Math.Abs(e.Legend.MaxTHeight - m)
 								ci = CSng(ci + cp * 0.15)
 							End If
-							PlotFormFactory.DrawText(j, x, [as], CInt(ci), ck, 1, g)
+							PlotFormFactory.DrawTextLine(j, x, [as], CInt(ci), ck, 1, g)
 							AxisHelper.DrawSymbol(ca, cc, cd, g)
 					End Select
 					Select Case e.Legend.VertSpacingType

@@ -395,7 +395,7 @@ Partial Module LegendLayout
 
                         titleX = legend.Left + legend.MarginInside(0) + legend.Entry(legend.EntryId).HortSymbol
 
-                        PlotFormFactory.DrawText(titleText, titleEntryWidth, titleHeight, CInt(titleX), entryTop, 1, canvas)
+                        PlotFormFactory.DrawTextLine(titleText, titleEntryWidth, titleHeight, CInt(titleX), entryTop, 1, canvas)
 
                         ' Orientation 0 stacks the entry below its own title; orientation 1 adds
                         ' the row's MaxTitleHeight instead so entries in a row line up.
@@ -455,9 +455,9 @@ Partial Module LegendLayout
                     If barExists = True Then
                         ' Every entry is drawn into a MaxTWidth by lineSpace box so columns stay
                         ' aligned.
-                        PlotFormFactory.DrawText(entryText, legend.MaxTWidth, lineSpace, CInt(textX + barWidth), textY, 1, canvas)
+                        PlotFormFactory.DrawTextLine(entryText, legend.MaxTWidth, lineSpace, CInt(textX + barWidth), textY, 1, canvas)
                     Else
-                        PlotFormFactory.DrawText(entryText, legend.MaxTWidth, lineSpace, CInt(textX), textY, 1, canvas)
+                        PlotFormFactory.DrawTextLine(entryText, legend.MaxTWidth, lineSpace, CInt(textX), textY, 1, canvas)
                     End If
 
 

@@ -365,7 +365,7 @@ Partial Friend Module LegendLayout
           If LType(PrintId).CustomTitle = 1 Then
             TitleWidth = Leg.Entry(Leg.EntryId).WidthEntry
             HTextPos = CSng(Leg.Left + Leg.MarginInside(0)) + Leg.Entry(Leg.EntryId).HortSymbol
-            Call PlotFormFactory.DrawText(TitleHTE, TitleWidth, TitleHeight, CInt(HTextPos), VertTextPos, 1, g)
+            Call PlotFormFactory.DrawTextLine(TitleHTE, TitleWidth, TitleHeight, CInt(HTextPos), VertTextPos, 1, g)
             ' With orientation 0 the entry is placed below its custom title.
             If Leg.Orientation = 0 Then
               VertTextPos = CInt(VertTextPos + TitleHeight)
@@ -396,7 +396,7 @@ Partial Friend Module LegendLayout
             HTextPos = CSng(HTextPos + HeightDiff * 0.15)
           End If
 
-          Call PlotFormFactory.DrawText(THTE, TitleTw, Change, CInt(HTextPos), TextTop, 1, g)
+          Call PlotFormFactory.DrawTextLine(THTE, TitleTw, Change, CInt(HTextPos), TextTop, 1, g)
 
           'call sub that draws the graph symbol
           Call AxisHelper.DrawSymbol(Sym, gX, gY, g)

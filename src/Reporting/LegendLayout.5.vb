@@ -260,7 +260,7 @@ Partial Module LegendLayout
 							[STop] = CInt(legend.Top + legend.MarginInside(2) + legend.THeightTitle + legend.SpacingBefore + legend.Entry(legend.EntryId).Vert)
 							If legend.GroupLabels(GroupNum).CustomTitle = 1 Then
 								sLeftt = CSng(legend.Left + legend.MarginInside(0)) + legend.Entry(legend.EntryId).HortSymbol
-								PlotFormFactory.DrawText(TitleDef, legend.Entry(legend.EntryId).WidthEntry, titleheight, CInt(sLeftt), [STop], 1, gfx)
+								PlotFormFactory.DrawTextLine(TitleDef, legend.Entry(legend.EntryId).WidthEntry, titleheight, CInt(sLeftt), [STop], 1, gfx)
 								If legend.Orientation = 0 Then [STop] = CInt([STop] + titleheight)
 							End If
 							' Adding the largest title height in the row keeps entries with and
@@ -286,7 +286,7 @@ Partial Module LegendLayout
 								sltt = System.Math.Abs(legend.MaxTHeight - theight)
 								sLefta = CSng(sLefta + (sltt * 0.15))
 							End If
-							PlotFormFactory.DrawText(TextDef, twidth, maxboxheight, CInt(sLefta), STopText, 1, gfx)
+							PlotFormFactory.DrawTextLine(TextDef, twidth, maxboxheight, CInt(sLefta), STopText, 1, gfx)
 							' When set to 0, the symbol takes its fill and border from the plot's
 							' interior objects instead of its group format. A single-base format
 							' always reads Group(0).

@@ -107,7 +107,7 @@ hj:                     : If .CustomLayout = 0 Then
 								Dim entryHeight As Single : If legend.Orientation = 1 Then entryHeight = legend.Entry(legend.EntryId).MaxHeight Else entryHeight = boxHeight
 								Dim entryTop As Integer = CType(legend.Top + legend.MarginInside(2) + legend.THeightTitle + legend.SpacingBefore + legend.Entry(legend.EntryId).Vert, Integer)
 								Dim textLeft, titleLeft, titleBoxWidth As Single
-								If legend.GroupLabels(groupIndex).CustomTitle = 1 Then titleBoxWidth = legend.Entry(legend.EntryId).WidthEntry : titleLeft = legend.Left + legend.MarginInside(0) + legend.Entry(legend.EntryId).HortSymbol : PlotFormFactory.DrawText(titleLine, titleBoxWidth, titleHeight, titleLeft, entryTop, 1, gr) : If legend.Orientation = 0 Then entryTop += titleHeight
+								If legend.GroupLabels(groupIndex).CustomTitle = 1 Then titleBoxWidth = legend.Entry(legend.EntryId).WidthEntry : titleLeft = legend.Left + legend.MarginInside(0) + legend.Entry(legend.EntryId).HortSymbol : PlotFormFactory.DrawTextLine(titleLine, titleBoxWidth, titleHeight, titleLeft, entryTop, 1, gr) : If legend.Orientation = 0 Then entryTop += titleHeight
 								' In orientation 1 the row's tallest title is skipped, so texts in
 								' a row line up.
 								If legend.Orientation = 1 Then entryTop += legend.Entry(legend.EntryId).MaxTitleHeight
@@ -120,7 +120,7 @@ hj:                     : If .CustomLayout = 0 Then
 								' of 30 and a text height of 20 move it down by 5.
 								If textHeight < entryHeight Then gap = Math.Abs(entryHeight - textHeight) : textTop += gap * 0.5
 								If textHeight < legend.MaxTHeight Then gap = Math.Abs(legend.MaxTHeight - textHeight) : textLeft += gap * 0.15
-								PlotFormFactory.DrawText(textLine, textWidth, boxHeight, textLeft, textTop, 1, gr)
+								PlotFormFactory.DrawTextLine(textLine, textWidth, boxHeight, textLeft, textTop, 1, gr)
 								PieChartDrawing.DrawSliceShape(slice, symbolX, symbolY, -45, 90, gr)
 						End Select
 						Select Case legend.VertSpacingType

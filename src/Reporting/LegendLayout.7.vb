@@ -337,7 +337,7 @@ Partial Module LegendLayout
                             If legend.GLab(groupId).CustomTitle = 1 Then
                                 entryWidth = legend.Entry(legend.EntryId).WidthEntry
                                 titleLeft = legend.Left + legend.MarginInside(0) + legend.Entry(legend.EntryId).HortSymbol
-                                PlotFormFactory.DrawText(titleText, entryWidth, titleHeight, titleLeft, vertPos, 1, canvas)
+                                PlotFormFactory.DrawTextLine(titleText, entryWidth, titleHeight, titleLeft, vertPos, 1, canvas)
                                 ' In orientation 0 the title sits above the label and pushes it
                                 ' down. In orientation 1 every label is pushed by MaxTitleHeight,
                                 ' so labels line up whether or not their entry has a title.
@@ -522,7 +522,7 @@ Partial Module LegendLayout
                     ' The drawing width comes from the inner legend width, Width minus the left
                     ' and right margins, together with the measured heading width.
                     titleWidth = SpecialFunctions.Add(CSng(legend.Width - legend.MarginInside(0) - legend.MarginInside(1)), legend.TWidthTitle)
-                    PlotFormFactory.DrawText(label1, titleWidth, titleHeight, legend.Left + legend.HortPosition, legend.VertPosition, 1, canvas)
+                    PlotFormFactory.DrawTextLine(label1, titleWidth, titleHeight, legend.Left + legend.HortPosition, legend.VertPosition, 1, canvas)
             End Select
             legend.VertPosition += (titleHeight + label1.MarginBelow(label1.LayType))
         End If
@@ -539,7 +539,7 @@ Partial Module LegendLayout
                 Case 3
                     ChartRenderer2.MeasureTextLine(label2, titleWidth, titleHeight, canvas)
                     titleWidth = SpecialFunctions.Add(CSng(legend.Width - legend.MarginInside(0) - legend.MarginInside(1)), legend.TWidthTitle)
-                    PlotFormFactory.DrawText(label2, titleWidth, titleHeight, legend.Left + legend.HortPosition, legend.VertPosition, 1, canvas)
+                    PlotFormFactory.DrawTextLine(label2, titleWidth, titleHeight, legend.Left + legend.HortPosition, legend.VertPosition, 1, canvas)
             End Select
             legend.VertPosition += (titleHeight + label2.MarginBelow(label2.LayType))
         End If

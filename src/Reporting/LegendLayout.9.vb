@@ -409,7 +409,7 @@ Partial Module LegendLayout
                         If LegSpace = True Or (LegSpace = False And LegType <> 1) Then
                             TextWidth = Legend.Entry(Legend.EntryId).WidthEntry
                             SymX = Legend.Left + Legend.MarginInside(0) + Legend.Entry(Legend.EntryId).HortSymbol
-                            PlotFormFactory.DrawText(tempTitle, TextWidth, xTitleHeight, CInt(SymX), SymY, 1, g)
+                            PlotFormFactory.DrawTextLine(tempTitle, TextWidth, xTitleHeight, CInt(SymX), SymY, 1, g)
                             If Legend.Orientation = 0 Then SymY = SymY + xTitleHeight
                         End If
                     End If
@@ -464,7 +464,7 @@ Partial Module LegendLayout
                     End If
 
                     'place text left just with default text offsets and calculated widths
-                    PlotFormFactory.DrawText(tempText, xTextSpace, VertSpacing, CInt(TextX), TextY, 1, g)
+                    PlotFormFactory.DrawTextLine(tempText, xTextSpace, VertSpacing, CInt(TextX), TextY, 1, g)
 
                     'add symbol and tickmarks
                     If SymLabel = True Then

@@ -293,7 +293,7 @@ Namespace Reporting
                                  titleLeft = CSng(plot.Legend.Left + plot.Legend.MarginInside(0)) + plot.Legend.Entry(plot.Legend.EntryId).HortSymbol
                                  ' The title box uses the full WidthEntry so that the title can
                                  ' span both the symbol and the text columns.
-                                 PlotFormFactory.DrawText(titleText, titleBoxWidth, titleHeight, CInt(titleLeft), entryTop, 1, g)
+                                 PlotFormFactory.DrawTextLine(titleText, titleBoxWidth, titleHeight, CInt(titleLeft), entryTop, 1, g)
                                  ' Only Orientation 0 pushes the entry below its own title.
                                  ' Orientation 1 instead adds the same MaxTitleHeight to every
                                  ' entry, whether or not the entry has a title.
@@ -341,7 +341,7 @@ Namespace Reporting
 
                               ' The text box is given the entry's box height, not the measured
                               ' text height.
-                              PlotFormFactory.DrawText(entryText, textWidth, boxHeight, CInt(textLeft), textTop, 1, g)
+                              PlotFormFactory.DrawTextLine(entryText, textWidth, boxHeight, CInt(textLeft), textTop, 1, g)
 
                         End Select
 
@@ -598,7 +598,7 @@ Namespace Reporting
                                              'use the combined width for the title
                                              'x
                                              titleLeft = CSng(plot.Legend.Left + plot.Legend.MarginInside(0)) + plot.Legend.Entry(plot.Legend.EntryId).HortSymbol
-                                             PlotFormFactory.DrawText(titleText, titleBoxWidth, titleHeight, CInt(titleLeft), entryTop, 1, g)
+                                             PlotFormFactory.DrawTextLine(titleText, titleBoxWidth, titleHeight, CInt(titleLeft), entryTop, 1, g)
                                              If plot.Legend.Orientation = 0 Then
                                                 entryTop = CInt(entryTop + titleHeight)
                                              End If
@@ -628,7 +628,7 @@ Namespace Reporting
                                           textTop = CInt(entryTop + System.Math.Abs(symbolHeight - textHeight) / 2)
 
                                           ' The text box height is this group entry's box height.
-                                          PlotFormFactory.DrawText(entryText, textWidth, groupBoxHeight, CInt(textLeft), textTop, 1, g)
+                                          PlotFormFactory.DrawTextLine(entryText, textWidth, groupBoxHeight, CInt(textLeft), textTop, 1, g)
 
                                     End Select
 
@@ -951,7 +951,7 @@ Namespace Reporting
                                              'use the combined width for the title
                                              'x
                                              titleLeft = CSng(plot.Legend.Left + plot.Legend.MarginInside(0)) + plot.Legend.Entry(plot.Legend.EntryId).HortSymbol
-                                             PlotFormFactory.DrawText(titleText, titleBoxWidth, titleHeight, CInt(titleLeft), entryTop, 1, g)
+                                             PlotFormFactory.DrawTextLine(titleText, titleBoxWidth, titleHeight, CInt(titleLeft), entryTop, 1, g)
                                              If plot.Legend.Orientation = 0 Then
                                                 entryTop = CInt(entryTop + titleHeight)
                                              End If
@@ -1004,7 +1004,7 @@ Namespace Reporting
 
                                           ' The text box height is the line box height, while the
                                           ' text is positioned against the combined height.
-                                          PlotFormFactory.DrawText(entryText, textWidth, lineBoxHeight, CInt(textLeft), textTop, 1, g)
+                                          PlotFormFactory.DrawTextLine(entryText, textWidth, lineBoxHeight, CInt(textLeft), textTop, 1, g)
 
                                           symbolX = CSng(plot.Legend.Left + plot.Legend.MarginInside(0)) + plot.Legend.Entry(plot.Legend.EntryId).HortSymbol + _
                                             plot.Legend.Entry(plot.Legend.EntryId).SymbolSpace / 2

@@ -359,7 +359,7 @@ Partial Module LegendRenderer
 							If plot.Legend.SymbolLabels(k).CustomTitle = 1 Then
 								Dim entryWidth As Single = plot.Legend.Entry(plot.Legend.EntryId).WidthEntry
 								Dim titleLeft As Single = plot.Legend.Left + plot.Legend.MarginInside(0) + plot.Legend.Entry(plot.Legend.EntryId).HortSymbol
-								PlotFormFactory.DrawText(titleLine, entryWidth, titleHeight, CInt(titleLeft), entryTop, 1, gfx)
+								PlotFormFactory.DrawTextLine(titleLine, entryWidth, titleHeight, CInt(titleLeft), entryTop, 1, gfx)
 								If (plot.Legend.Orientation = 0) Then
 									entryTop = entryTop + titleHeight
 								End If
@@ -386,7 +386,7 @@ Partial Module LegendRenderer
 								' the tallest label.
 								textLeft = textLeft + (heightShift * 0.15)
 							End If
-							PlotFormFactory.DrawText(textLine, textWidth, rowHeight, CInt(textLeft), textTop, 1, gfx)
+							PlotFormFactory.DrawTextLine(textLine, textWidth, rowHeight, CInt(textLeft), textTop, 1, gfx)
 							AxisHelper.DrawSymbol(symbol, symbolX, symbolY, gfx)
 					End Select
 					Select Case plot.Legend.VertSpacingType

@@ -407,7 +407,7 @@ Partial Module MosaicPlotting
                                             Dim Widthnew As Single
                                             Widthnew = .WidthEntry 'entry width is used here....
                                             Xtitle = (legend.Left + legend.MarginInside(0)) + .HortSymbol
-                                            Call PlotFormFactory.DrawText(titleText, Widthnew, titleHeight, Xtitle, yPos, 1, gr)
+                                            Call PlotFormFactory.DrawTextLine(titleText, Widthnew, titleHeight, Xtitle, yPos, 1, gr)
                                             If (legend.Orientation = 0) Then yPos = yPos + titleHeight
                                         End If
 
@@ -450,7 +450,7 @@ Partial Module MosaicPlotting
                                             xText = xText + (TRowOffset * 0.15)
                                         End If
 
-                                        Call PlotFormFactory.DrawText(labelText, textWidth, boxHeight, xText, yText, 1, gr)
+                                        Call PlotFormFactory.DrawTextLine(labelText, textWidth, boxHeight, xText, yText, 1, gr)
                                         If (legend.GLabSymDisplayType <> 2) Then
                                             Call AxisHelper.DrawSymbol(symbol, xSymbol, ySymbol, gr)
                                         End If

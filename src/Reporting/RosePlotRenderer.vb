@@ -2564,7 +2564,7 @@ For i = StartLevel To RosePlotOut.NumMagnitudeCircles
     'Modify the X and Y position to readjust with regard to center
     ComputeLabelPosition(MyAng, Radius1, GraphCenterX, GraphCenterY, LabelWidth, LabelHeight, RosePlotOut.MagnitudeLabelShiftHorizontal, RosePlotOut.MagnitudeLabelShiftVertical, OffsetX, OffsetY)
 
-    PlotFormFactory.DrawText(FS1, LabelWidth, LabelHeight, CInt(OffsetX), CInt(OffsetY), 1, g)
+    PlotFormFactory.DrawTextLine(FS1, LabelWidth, LabelHeight, CInt(OffsetX), CInt(OffsetY), 1, g)
 Next i
 
 End Sub
@@ -2687,7 +2687,7 @@ For i = 1 To RosePlotOut.ReferenceCircleNumMajorTicks
     ' Positions use ValueToPrint + ReferenceAngle whatever the Direction; Direction only changes
     ' the text.
     ComputeLabelPosition(ValueToPrint + RosePlotOut.ReferenceAngle, Radius1, GraphCenterX, GraphCenterY, LabelWidth, LabelHeight, 0, 0, x1, y1)
-    PlotFormFactory.DrawText(FS1, LabelWidth, LabelHeight, CInt(x1), CInt(y1), 1, g)
+    PlotFormFactory.DrawTextLine(FS1, LabelWidth, LabelHeight, CInt(x1), CInt(y1), 1, g)
 Next i
 End Sub
 
