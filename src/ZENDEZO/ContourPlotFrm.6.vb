@@ -238,7 +238,7 @@ Partial Public NotInheritable Class ContourPlotFrm
                     ' The two-argument form binds only the setting; no control is enabled or
                     ' disabled with the legend switch. The same form is used for the NewColumn and
                     ' integer-only options.
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox01, ContourPlot.Legend.Active)
+                    Reporting.PlotRenderer3.SetFlagFromCheckBox(CheckBox01, ContourPlot.Legend.Active)
                 Case LegendCheckBox04.Name
                     Reporting.PlotRenderer3.ToggleControlAndFlag(LegendCheckBox04, LegendPanel01, ContourPlot.Legend.Label.Active)
                 Case LegendCheckBox03.Name
@@ -253,17 +253,17 @@ Partial Public NotInheritable Class ContourPlotFrm
                     ' With no row selected, SelectedIndex is -1 and element 0 is read. The edited
                     ' label therefore follows the list selection at the moment of the click.
                     Dim iCurr As Integer = ContourPlot.Legend.GroupOrder(CheckedList03.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(LegendCheckBox02, ContourPlot.Legend.GroupLabels(iCurr).NewColumn)
+                    Reporting.PlotRenderer3.SetFlagFromCheckBox(LegendCheckBox02, ContourPlot.Legend.GroupLabels(iCurr).NewColumn)
                 Case CheckBox4.Name
                     ' Same 1-based mapping as the group labels, but through _vLabOrder and
                     ' CheckedList02. SelectedIndex 0 edits VLab(_vLabOrder(1)).
                     Dim jCurr As Integer = _vLabOrder(CheckedList02.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox4, ContourPlot.Legend.ValueLabels2(jCurr).NewColumn)
+                    Reporting.PlotRenderer3.SetFlagFromCheckBox(CheckBox4, ContourPlot.Legend.ValueLabels2(jCurr).NewColumn)
                 Case CheckBox5.Name
                     ' Same 1-based mapping through _sLabOrder and CheckedList01. With no row
                     ' selected, element 0 of _sLabOrder is used.
                     Dim kCurr As Integer = _sLabOrder(CheckedList01.SelectedIndex + 1)
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox5, ContourPlot.Legend.SymbolLabels(kCurr).NewColumn)
+                    Reporting.PlotRenderer3.SetFlagFromCheckBox(CheckBox5, ContourPlot.Legend.SymbolLabels(kCurr).NewColumn)
                 Case LegendCheckBox05.Name
                     ' Recomputed in each case rather than shared, because only one Case runs per
                     ' event and each reads the list selection current at that moment.
@@ -287,7 +287,7 @@ Partial Public NotInheritable Class ContourPlotFrm
                 Case CheckBox6.Name
                     ' The three-argument form ties two dependent controls to one checkbox, here
                     ' Panel72 and Panel03 for the legend group display.
-                    Reporting.PlotRenderer3.BindCheckState(CheckBox6, Panel72, Panel03, ContourPlot.Legend.ShowGroups)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox6, Panel72, Panel03, ContourPlot.Legend.ShowGroups)
                 Case ContourCheckBox02.Name
                     Dim iCurr As Integer = ContourPlot.Legend.GroupOrder(CheckedList03.SelectedIndex + 1)
                     Reporting.PlotRenderer3.ToggleControlAndFlag(ContourCheckBox02, Button13, ContourPlot.Legend.GroupLabels(iCurr).CustomFont)
@@ -305,7 +305,7 @@ Partial Public NotInheritable Class ContourPlotFrm
                     Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBoxTwo, SpinBoxThree, ContourPlot.Legend.GroupLabels(iCurr).CustomLength)
                 Case CheckBoxThree2.Name
                     ' Only title label 0 is bound here. PanelSix and PanelFour2 both follow it.
-                    Reporting.PlotRenderer3.BindCheckState(CheckBoxThree2, PanelSix, PanelFour2, ContourPlot.Legend.TextLabels(0).Show)
+                    Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBoxThree2, PanelSix, PanelFour2, ContourPlot.Legend.TextLabels(0).Show)
                 Case ContourCheckBox07.Name
                     Dim jCurr As Integer = _vLabOrder(CheckedList02.SelectedIndex + 1)
                     Reporting.PlotRenderer3.ToggleControlAndFlag(ContourCheckBox07, ContourButton09, ContourPlot.Legend.ValueLabels2(jCurr).CustomFont)
