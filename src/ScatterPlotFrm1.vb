@@ -28,19 +28,19 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 ' The list index is zero-based and the plot collections are one-based, so the
                 ' first row maps to element 1.
                 With _scatterPlot.Line(SelectedSeriesListBox.SelectedIndex + 1)
-                    .X1 = TextBoxD.Text
+                    .X12 = TextBoxD.Text
                 End With
             ElseIf tn = TextBoxB.Name Then
                 With _scatterPlot.Line(SelectedSeriesListBox.SelectedIndex + 1)
-                    .X2 = TextBoxB.Text
+                    .X22 = TextBoxB.Text
                 End With
             ElseIf tn = TextBoxC.Name Then
                 With _scatterPlot.Line(SelectedSeriesListBox.SelectedIndex + 1)
-                    .Y1 = TextBoxC.Text
+                    .Y12 = TextBoxC.Text
                 End With
             ElseIf tn = TextBoxA.Name Then
                 With _scatterPlot.Line(SelectedSeriesListBox.SelectedIndex + 1)
-                    .Y2 = TextBoxA.Text
+                    .Y22 = TextBoxA.Text
                 End With
             ElseIf tn = GetTextBoxE().Name Then
                 With _scatterPlot.Labs.Comments(ColorListBox.SelectedIndex + 1)
@@ -75,32 +75,32 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 ' The group list is shown in GroupOrder order, so row 0 maps to group
                 ' GroupOrder(1), not group 1.
                 ng = _scatterPlot.Legend.GroupOrder(GroupVariableListBox.SelectedIndex + 1)
-                _scatterPlot.Legend.GLab(ng).TxT.Text = TextBoxJ.Text
+                _scatterPlot.Legend.GroupLabels(ng).TxT.Text = TextBoxJ.Text
 
             ElseIf tn = TextBox12.Name Then
                 ' List rows map to legend entries through these index arrays rather than directly.
-                With _scatterPlot.Legend.TLab(_groupIndexes(VariableListBox.SelectedIndex + 1))
+                With _scatterPlot.Legend.TextLabels(_groupIndexes(VariableListBox.SelectedIndex + 1))
                     .CombiningText = TextBox12.Text
                 End With
 
             ElseIf tn = TextBoxNC92.Name Then
-                _scatterPlot.Legend.VLab(_vLabIndexes(YVariableListBox.SelectedIndex + 1)).TxT.Text = TextBoxNC92.Text
+                _scatterPlot.Legend.ValueLabels2(_vLabIndexes(YVariableListBox.SelectedIndex + 1)).TxT.Text = TextBoxNC92.Text
 
             ElseIf tn = TextBoxNC94.Name Then
-                _scatterPlot.Legend.SLab(_sLabIndexes(XVariableListBox.SelectedIndex + 1)).TxT.Text = TextBoxNC94.Text
+                _scatterPlot.Legend.SymbolLabels(_sLabIndexes(XVariableListBox.SelectedIndex + 1)).TxT.Text = TextBoxNC94.Text
 
             ElseIf tn = TitleTextBox.Name Then
                 ng = _scatterPlot.Legend.GroupOrder(GroupVariableListBox.SelectedIndex + 1)
-                _scatterPlot.Legend.GLab(ng).Title.Text = TitleTextBox.Text
+                _scatterPlot.Legend.GroupLabels(ng).Title.Text = TitleTextBox.Text
 
             ElseIf tn = XLabelTextBox.Name Then
-                _scatterPlot.Legend.TLab(_groupIndexes(VariableListBox.SelectedIndex + 1)).Title.Text = XLabelTextBox.Text
+                _scatterPlot.Legend.TextLabels(_groupIndexes(VariableListBox.SelectedIndex + 1)).Title.Text = XLabelTextBox.Text
 
             ElseIf tn = YLabelTextBox.Name Then
-                _scatterPlot.Legend.VLab(_vLabIndexes(YVariableListBox.SelectedIndex + 1)).Title.Text = YLabelTextBox.Text
+                _scatterPlot.Legend.ValueLabels2(_vLabIndexes(YVariableListBox.SelectedIndex + 1)).Title.Text = YLabelTextBox.Text
 
             ElseIf tn = TextBox1.Name Then
-                _scatterPlot.Legend.SLab(_sLabIndexes(XVariableListBox.SelectedIndex + 1)).Title.Text = TextBox1.Text
+                _scatterPlot.Legend.SymbolLabels(_sLabIndexes(XVariableListBox.SelectedIndex + 1)).Title.Text = TextBox1.Text
             Else
                 ' Any other text box writes no setting and only refreshes the group list.
                 gc = _scatterPlot.Legend.GroupOrder(GroupVariableListBox.SelectedIndex + 1)

@@ -170,7 +170,7 @@ Partial Module AxisLabelRenderer
 				Order(JJ) = CInt(NumberParser2.ParseNumericText(TestStr(ntokens)))
 			Next
 			ntokens = ntokens + 1
-			PlotData.LoadFromString(TestStr(ntokens))
+			PlotData.Parse(TestStr(ntokens))
 			ntokens = ntokens + 1
 			RegLine.Parse(TestStr(ntokens))
 			ntokens = ntokens + 1
@@ -269,7 +269,7 @@ Partial Module AxisLabelRenderer
 			outStr = outStr & PrecySeparator & GridLine2(1).Serialize
 			outStr = outStr & PrecySeparator & Labs.SerializeFourTitles
 
-			outStr = outStr & PrecySeparator & Legend.Serialize
+			outStr = outStr & PrecySeparator & Legend.ToFingerprint
 
 			outStr = outStr & PrecySeparator & Meta.Serialize
 

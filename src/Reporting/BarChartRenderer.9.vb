@@ -126,7 +126,7 @@ Partial Module BarChartRenderer
             For I = 0 To NumOrder
                 K += 1 : Order(I) = CInt(NumberParser2.ParseNumericText(SubParameters(K)))
             Next I
-            K += 1 : PlotData.DecodeAllParameters(SubParameters(K))
+            K += 1 : PlotData.Parse(SubParameters(K))
             K += 1 : ExtraSymbols.Deserialize(SubParameters(K))
             ' A value that cannot be converted falls back to 0.
             K += 1 : Xfactor = SpecialFunctions.ToDoubleValue(NumberParser2.ParseNumericText(SubParameters(K)), 0)
@@ -153,7 +153,7 @@ Partial Module BarChartRenderer
             K += 1 : BarS.ShowSymbol = CInt(NumberParser2.ParseNumericText(SubParameters(K)))
             K += 1 : BarS.Stack = CInt(NumberParser2.ParseNumericText(SubParameters(K)))
             K += 1 : BarS.Border.Parse(SubParameters(K))
-            K += 1 : BarS.FillGroups.DecodeAllParameters(SubParameters(K))
+            K += 1 : BarS.FillGroups.Parse(SubParameters(K))
             K += 1 : BarS.Line.Parse(SubParameters(K))
             K += 1 : BarS.SymGroups.Deserialize(SubParameters(K))
             ' Records with Version 0 end before these two fields, so both reverse-order settings
@@ -214,7 +214,7 @@ Partial Module BarChartRenderer
             Parms &= S & GridLine2(0).Serialize
             Parms &= S & GridLine2(1).Serialize
             Parms &= S & Labs.SerializeFourTitles
-            Parms &= S & Legend.Encode
+            Parms &= S & Legend.ToFingerprint
             Parms &= S & Meta.Serialize
             ' Writes NumOrder + 1 entries. Order must have at least that many elements when this
             ' runs.
@@ -244,7 +244,7 @@ Partial Module BarChartRenderer
             Parms &= S & BarS.ShowSymbol.ToString
             Parms &= S & BarS.Stack.ToString
             Parms &= S & BarS.Border.Serialize
-            Parms &= S & BarS.FillGroups.EncodeAllParameters
+            Parms &= S & BarS.FillGroups.Serialize
             Parms &= S & BarS.Line.Serialize
             Parms &= S & BarS.SymGroups.Serialize
             ' These two fields are read back only when Version is 1 or higher, and this method

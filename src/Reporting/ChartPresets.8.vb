@@ -22,7 +22,7 @@ Partial Friend Module ChartPresets
             AxisHelper.ConfigureSymbol(RawDataSymbol, _SymbolShapes.CircleSymbol, 35.0F, Color.Black)
             LineValLabs.Active = _YesNo.Yes
             LineValLabs.RefType = _RefValGroupType.None
-            LineValLabs.Format.Init(0)
+            LineValLabs.Format.SetDefaults(0)
             LineValLabs.NumRefVals = 0
             ' NumRefVals is an upper bound, so 0 allocates one element. Index 0 must exist before
             ' the next two lines write to it.
@@ -68,13 +68,13 @@ Partial Friend Module ChartPresets
                             theColor = Color.Purple
                     End Select
                     '
-                    .PlotLine.Line.Init(_ObjectNumType.One, _LineDirection.Diagonal, 1, theColor)
+                    .PlotLine.Line.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 1, theColor)
                     .PlotLine.LineAddEnds.SetActive(0)
                     '
                     .PlotLineShade.Active = _YesNo.No
                     ' The shade stays off but takes the line's colour, so switching it on later
                     ' matches its line.
-                    .PlotLineShade.Init(_ObjectNumType.One, _ObjectFormatSource.SingleBase, theColor, 80)
+                    .PlotLineShade.Initialize(_ObjectNumType.One, _ObjectFormatSource.SingleBase, theColor, 80)
                 End With
             Next
             '
@@ -94,7 +94,7 @@ Partial Friend Module ChartPresets
             ReDim GridLine1(1)
             ReDim GridLine2(1)
             ReDim GridLineStage(1)
-            Legend.AllocateArrays()
+            Legend.InitializeMargins()
             Labs.AllocateArrays()
             ' The PD fields assigned further down replace what this call gives them, so it must
             ' stay ahead of them.
@@ -125,10 +125,10 @@ Partial Friend Module ChartPresets
             PD.DataHeight = 500
             ' 1.5 × 500 gives a data area 750 wide.
             PD.DataWidth = CInt(1.5 * PD.DataHeight)
-            PD.BackgroundFrame.Init(_ObjectNumType.One, _LineDirection.Diagonal, 4, Color.Black)
+            PD.BackgroundFrame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 4, Color.Black)
             PD.BackgroundFrameAddEnds.SetActive(0)
-            PD.BackgroundFill.Init(Color.White)
-            PD.InteriorFill.Init(Color.White)
+            PD.BackgroundFill.Reset(Color.White)
+            PD.InteriorFill.Reset(Color.White)
             PD.BackgroundTransparency = 0
             PD.InteriorTransparency = 0
             PD.ShowBackgroundFill = 1
@@ -162,8 +162,8 @@ Partial Friend Module ChartPresets
             For I As Int32 = 0 To Legend.NumEntryOrder
                 Legend.EntryOrder(I) = I
             Next I
-            Legend.Fill.Init(Color.White)
-            Legend.Frame.Init(_ObjectNumType.One, _LineDirection.Diagonal, 1, Color.Black)
+            Legend.Fill.Reset(Color.White)
+            Legend.Frame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 1, Color.Black)
             Legend.FrameAddEnds.SetActive(0)
             Legend.Label.InitNormalText10(1, StringTable.ReadString(24508))
             Legend.Label.ApplyLayoutPreset(5)
@@ -200,66 +200,66 @@ Partial Friend Module ChartPresets
                 Legend.GroupOrder(I) = I
             Next I
             Legend.NumGLab = NumSyms
-            ReDim Legend.GLab(Legend.NumGLab)
+            ReDim Legend.GroupLabels(Legend.NumGLab)
             For I As Int32 = 0 To Legend.NumGLab
-                PlotRenderer3.ConfigureLegendGroup(1, I, Legend.GLab(I))
+                PlotRenderer3.ConfigureLegendGroup(1, I, Legend.GroupLabels(I))
             Next I
             Legend.GLabUseActualSymSize = 0
             Legend.GLabWidthSource = _GroupLabelWidthSourceType.Auto
             Legend.VertSpacingType = _LegendVertLabelSpacingType.Auto
             Legend.GLabSymDisplayType = _LegendSymbolDisplayType.All
-            Legend.GLab(1).TxT.Text = StringTable.ReadString(328493)
-            Legend.GLab(2).TxT.Text = StringTable.ReadString(328514)
-            Legend.GLab(3).TxT.Text = StringTable.ReadString(101561)
+            Legend.GroupLabels(1).TxT.Text = StringTable.ReadString(328493)
+            Legend.GroupLabels(2).TxT.Text = StringTable.ReadString(328514)
+            Legend.GroupLabels(3).TxT.Text = StringTable.ReadString(101561)
             '
             Legend.TLabColorSource = _TitleLabelColorSourceType.UniqueColorEachTitle
             Legend.TLabWidthSource = _GroupLabelWidthSourceType.Auto
             ' Upper bound 9 gives TLab(0) to TLab(9), and the texts below fill 1 to 9.
             Legend.NumTLab = 9
-            ReDim Legend.TLab(Legend.NumTLab)
+            ReDim Legend.TextLabels(Legend.NumTLab)
             For I As Int32 = 0 To Legend.NumTLab
-                PlotRenderer3.ConfigureLegendGroup(2, I, Legend.TLab(I))
+                PlotRenderer3.ConfigureLegendGroup(2, I, Legend.TextLabels(I))
                 ' Every title label except TLab(1) is shown, including TLab(0). TLab(1) still gets
                 ' text below for both data types.
-                If I <> 1 Then Legend.TLab(I).Show = 1
+                If I <> 1 Then Legend.TextLabels(I).Show = 1
             Next I
-            Legend.TLab(2).TxT.Text = StringTable.ReadString(206971)
+            Legend.TextLabels(2).TxT.Text = StringTable.ReadString(206971)
             Select Case DataType
                 ' Title label 4 has three texts: one for ScaleKindOne, one for ScaleKindThree, and
                 ' one for every other kind.
-                Case DataKind.ScaleKindOne : Legend.TLab(4).TxT.Text = StringTable.ReadString(327333)
-                Case DataKind.ScaleKindThree : Legend.TLab(4).TxT.Text = StringTable.ReadString(328172)
-                Case Else : Legend.TLab(4).TxT.Text = StringTable.ReadString(322269)
+                Case DataKind.ScaleKindOne : Legend.TextLabels(4).TxT.Text = StringTable.ReadString(327333)
+                Case DataKind.ScaleKindThree : Legend.TextLabels(4).TxT.Text = StringTable.ReadString(328172)
+                Case Else : Legend.TextLabels(4).TxT.Text = StringTable.ReadString(322269)
             End Select
             Select Case DataType
                 Case DataKind.ScaleKindThree
-                    Legend.TLab(1).TxT.Text = StringTable.ReadString(31995)
-                    Legend.TLab(5).TxT.Text = StringTable.ReadString(328201)
-                    Legend.TLab(8).TxT.Text = StringTable.ReadString(328230)
+                    Legend.TextLabels(1).TxT.Text = StringTable.ReadString(31995)
+                    Legend.TextLabels(5).TxT.Text = StringTable.ReadString(328201)
+                    Legend.TextLabels(8).TxT.Text = StringTable.ReadString(328230)
                 Case Else
-                    Legend.TLab(1).TxT.Text = StringTable.ReadString(323095)
-                    Legend.TLab(5).TxT.Text = StringTable.ReadString(321934)
-                    Legend.TLab(8).TxT.Text = StringTable.ReadString(321057)
+                    Legend.TextLabels(1).TxT.Text = StringTable.ReadString(323095)
+                    Legend.TextLabels(5).TxT.Text = StringTable.ReadString(321934)
+                    Legend.TextLabels(8).TxT.Text = StringTable.ReadString(321057)
             End Select
-            Legend.TLab(9).TxT.Text = StringTable.ReadString(320799)
-            Legend.TLab(3).TxT.Text = StringTable.ReadString(47414)
-            Legend.TLab(6).TxT.Text = StringTable.ReadString(321581)
-            Legend.TLab(7).TxT.Text = StringTable.ReadString(321319)
+            Legend.TextLabels(9).TxT.Text = StringTable.ReadString(320799)
+            Legend.TextLabels(3).TxT.Text = StringTable.ReadString(47414)
+            Legend.TextLabels(6).TxT.Text = StringTable.ReadString(321581)
+            Legend.TextLabels(7).TxT.Text = StringTable.ReadString(321319)
             '
             Legend.VLabColorSource = 0
             Legend.VLabWidthSource = _GroupLabelWidthSourceType.Auto
             Legend.NumVLab = 1
-            ReDim Legend.VLab(Legend.NumVLab)
+            ReDim Legend.ValueLabels2(Legend.NumVLab)
             For I As Int32 = 0 To Legend.NumVLab
-                PlotRenderer3.ConfigureLegendGroup(3, I, Legend.VLab(I))
+                PlotRenderer3.ConfigureLegendGroup(3, I, Legend.ValueLabels2(I))
             Next I
             Legend.SLabColorSource = 0
             Legend.SLabUseActualSymSize = 1
             Legend.SLabDisplayAsSquares = 0
             Legend.NumSLab = 1
-            ReDim Legend.SLab(Legend.NumSLab)
+            ReDim Legend.SymbolLabels(Legend.NumSLab)
             For I As Int32 = 0 To Legend.NumSLab
-                PlotRenderer3.ConfigureLegendGroup(4, I, Legend.SLab(I))
+                PlotRenderer3.ConfigureLegendGroup(4, I, Legend.SymbolLabels(I))
             Next I
             '
             NumLines = 1
@@ -273,25 +273,25 @@ Partial Friend Module ChartPresets
             With GridLine1(1)
                 .Active = 0
                 .Txt = ""
-                .Line.Init(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
                 .LineAddEnds.SetActive(1)
             End With
             With GridLine2(1)
                 .Active = 0
                 .Txt = ""
-                .Line.Init(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
                 .LineAddEnds.SetActive(1)
             End With
             With GridLine1(0)
                 .Active = 0
                 .Txt = ""
-                .Line.Init(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
                 .LineAddEnds.SetActive(1)
             End With
             With GridLine2(0)
                 .Active = 0
                 .Txt = ""
-                .Line.Init(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
                 .LineAddEnds.SetActive(1)
             End With
             ' GridLineStage(0) is the only grid line that starts active; GridLineStage(1) is left
@@ -299,7 +299,7 @@ Partial Friend Module ChartPresets
             With GridLineStage(0)
                 .Active = 1
                 .Txt = ""
-                .Line.Init(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
                 .LineAddEnds.SetActive(1)
             End With
             '
@@ -316,48 +316,48 @@ Partial Friend Module ChartPresets
             With Axis(0)
                 .Active = 1
                 .CrossesAxis = ""
-                .TickMajor.Init(1, 1, 6, 0, Color.Black)
-                .TickMinor.Init(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(1, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 1
                 .LogBaseId = _LogParameters.NaturalLogarithm
                 .LogFormat = _LogAxisNumberFormat.UsePowerTen
-                .Line.Init(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 1
             End With
             With Axis(1)
                 .Active = 1
                 .CrossesAxis = ""
-                .TickMajor.Init(0, 1, 6, 0, Color.Black)
-                .TickMinor.Init(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(0, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 1
                 .LogBaseId = _LogParameters.NaturalLogarithm
                 .LogFormat = _LogAxisNumberFormat.UsePowerTen
-                .Line.Init(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 0
             End With
             With Axis(2)
                 .Active = 1
                 .CrossesAxis = ""
-                .TickMajor.Init(0, 1, 6, 0, Color.Black)
-                .TickMinor.Init(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(0, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 1
                 .LogBaseId = _LogParameters.NaturalLogarithm
                 .LogFormat = _LogAxisNumberFormat.UsePowerTen
-                .Line.Init(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 0
             End With
             With Axis(3)
                 .Active = 1
                 .CrossesAxis = ""
-                .TickMajor.Init(1, 1, 6, 0, Color.Black)
-                .TickMinor.Init(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(1, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 1
                 .LogBaseId = _LogParameters.NaturalLogarithm
                 .LogFormat = _LogAxisNumberFormat.UsePowerTen
-                .Line.Init(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 1
             End With
@@ -389,7 +389,7 @@ Partial Friend Module ChartPresets
                 .Ref.MinRefPtStr = ""
                 .Ref.Label.InitNormalText10(1, "")
                 .Ref.Label.ApplyLayoutPreset(4)
-                .Ref.Format.Init(YNumFormat)
+                .Ref.Format.SetDefaults(YNumFormat)
                 .Ref.Characters = 8
                 .Ref.NumRefs = 0
                 ReDim .Ref.RefValue(.Ref.NumRefs)
@@ -422,7 +422,7 @@ Partial Friend Module ChartPresets
                 .Ref.MinRefPtStr = ""
                 .Ref.Label.InitNormalText10(1, "")
                 .Ref.Label.ApplyLayoutPreset(12)
-                .Ref.Format.Init(XNumFormat)
+                .Ref.Format.SetDefaults(XNumFormat)
                 .Ref.Characters = 8
                 .Ref.NumRefs = 0
                 ReDim .Ref.RefValue(.Ref.NumRefs)
@@ -435,14 +435,14 @@ Partial Friend Module ChartPresets
             Axis(2).Ref.Active = 0
             Axis(2).Ref.Label.Active = 0
             '
-            Axis(0).GridMajor.Init(0)
-            Axis(0).GridMinor.Init(0)
-            Axis(1).GridMajor.Init(0)
-            Axis(1).GridMinor.Init(0)
-            Axis(2).GridMajor.Init(1)
-            Axis(2).GridMinor.Init(1)
-            Axis(3).GridMajor.Init(1)
-            Axis(3).GridMinor.Init(1)
+            Axis(0).GridMajor.ApplyPreset(0)
+            Axis(0).GridMinor.ApplyPreset(0)
+            Axis(1).GridMajor.ApplyPreset(0)
+            Axis(1).GridMinor.ApplyPreset(0)
+            Axis(2).GridMajor.ApplyPreset(1)
+            Axis(2).GridMinor.ApplyPreset(1)
+            Axis(3).GridMajor.ApplyPreset(1)
+            Axis(3).GridMinor.ApplyPreset(1)
             ' Major grids are switched off after Init, so all four end inactive whatever value
             ' Init was given. The minor grids keep what Init set.
             Axis(0).GridMajor.Active = 0

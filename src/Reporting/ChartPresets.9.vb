@@ -22,10 +22,10 @@ Partial Module ChartPresets
 				ReDim GridLine1(1)
 				ReDim GridLine2(1)
 				ReDim GridLineStage(1)
-				Legend.Clear()
+				Legend.InitializeMargins()
 				Labs.Clear()
 				InitializePlotFrame(PD)
-				Meta.Clear()
+				Meta.AllocateArrays()
 				i = i + 1
 				' Fields are read from s(1) onward, and s(0) is never read. The read order must
 				' match Serialize field for field. The full count is 34 + NumOrder + NumLines +
@@ -65,9 +65,9 @@ Partial Module ChartPresets
 				i = i + 1
 				Labs.Parse(s(i))
 				i = i + 1
-				Legend.Parse(3, s(i), 17)
+				Legend.LoadLegend(3, s(i), 17)
 				i = i + 1
-				Meta.Parse(s(i))
+				Meta.Deserialize(s(i))
 				ReDim Order(NumOrder)
 				' Order holds NumOrder+1 entries (0 To NumOrder), while Line and PlotLines below
 				' use only 1 To their count, leaving index 0 unused.
@@ -164,7 +164,7 @@ Partial Module ChartPresets
 			Serialize = Serialize + delimiter + GridLine2(0).Serialize
 			Serialize = Serialize + delimiter + GridLine2(1).Serialize
 			Serialize = Serialize + delimiter + Labs.Serialize
-			Serialize = Serialize + delimiter + Legend.Serialize
+			Serialize = Serialize + delimiter + Legend.ToFingerprint
 			Serialize = Serialize + delimiter + Meta.Serialize
 			' Copies the displayed SubOrder back into Order through SubOrderIndexes before Order
 			' is written. Serialize therefore changes Order, and edits made through SubOrder are

@@ -63,7 +63,7 @@ Partial Module CurveModels
     Dim X1 As Double, X2 As Double, Y1 As Double, Y2 As Double
 
     SPT.Meta.InitializeAxes(SPT.PD.Orientation)
-    SPT.PD.SetRows()
+    SPT.PD.AllocateArrays()
     SPT.PlotSubType = SPIT.ScatterParms.PlotSubType
 
     ' ShowAlpha 0 sets both flags to 1 and ShowAlpha 1 clears them; other values leave them as
@@ -109,15 +109,15 @@ Partial Module CurveModels
           If SPIT.ScatterParms.GraphicsInitType = 1 Then
             SPT.GroupCount(iGroup) = SPT.Ex.NumPointsPerGroup
           Else
-            Select Case SPIT.ScatterParms.CF.FPT.RoutineSet
+            Select Case SPIT.ScatterParms.CurveFit.FPT.RoutineSet
               Case = 0
                 SPT.GroupCount(iGroup) = SPIT.ScatterParms.CG(iGroup).NumObs
               Case = 2
-                SPT.GroupCount(iGroup) = SPIT.ScatterParms.CF.FPT.NumRows
+                SPT.GroupCount(iGroup) = SPIT.ScatterParms.CurveFit.FPT.NumRows
               Case = 1
-                SPT.GroupCount(iGroup) = SPIT.ScatterParms.CF.FPT.NumRows
+                SPT.GroupCount(iGroup) = SPIT.ScatterParms.CurveFit.FPT.NumRows
               Case = 3
-                SPT.GroupCount(iGroup) = SPIT.ScatterParms.CF.FPT.NumRows
+                SPT.GroupCount(iGroup) = SPIT.ScatterParms.CurveFit.FPT.NumRows
             End Select
           End If
         Next iGroup
@@ -135,7 +135,7 @@ Partial Module CurveModels
         If SPT.ResidLine.Active <> 0 Then
           Needed_Calc = True
         End If
-        If SPIT.ScatterParms.CF.FPT.NoCI = 0 Then
+        If SPIT.ScatterParms.CurveFit.FPT.NoCI = 0 Then
           If (SPT.CLInd.Active Or SPT.CLIndFill.Active) <> 0 Then
             Needed_Calc = True
           End If
@@ -447,52 +447,52 @@ Partial Module CurveModels
                     ' back-transformed and, when Bias is set, bias-adjusted. The other routine
                     ' sets use CF through PI only.
                     PI.XVal = SUB_Group.Runs(0).Entries(iGroup).LineBaselines(I)
-                    PI.XTran = FitRoutines.ForwardTransformX(SPIT.ScatterParms.CF.FPT.XTransNo, PI.XVal)
+                    PI.XTran = FitRoutines.ForwardTransformX(SPIT.ScatterParms.CurveFit.FPT.XTransNo, PI.XVal)
                     TempX = SUB_Group.Runs(0).Entries(iGroup).LineBaselines(I)
-                    TranX = FitRoutines.ForwardTransformX(SPIT.ScatterParms.CF.FPT.XTransNo, TempX)
-                    Select Case SPIT.ScatterParms.CF.FPT.FuncType
+                    TranX = FitRoutines.ForwardTransformX(SPIT.ScatterParms.CurveFit.FPT.XTransNo, TempX)
+                    Select Case SPIT.ScatterParms.CurveFit.FPT.FuncType
                       Case = 1
                         .LineBaselines(I) = TempX
-                        Select Case SPIT.ScatterParms.CF.FPT.RoutineSet
+                        Select Case SPIT.ScatterParms.CurveFit.FPT.RoutineSet
                           Case = 0
-                            Call EvaluateModel(TranX, SPIT.ScatterParms.CF.FPT.ModelType, SPIT.ScatterParms.CG(iGroup), ResidY)
-                            ResidY = FitRoutines.BackTransformY(SPIT.ScatterParms.CF.FPT.YTransNo, ResidY)
-                            If SPIT.ScatterParms.CF.Bias <> 0 Then
-                              ResidY = FitRoutines.ApplyBiasTransform(SPIT.ScatterParms.CF.FPT.YTransNo, ResidY, SPIT.ScatterParms.CG(iGroup).Sgm2, SPIT.ScatterParms.CG(iGroup).LogSgm2)
+                            Call EvaluateModel(TranX, SPIT.ScatterParms.CurveFit.FPT.ModelType, SPIT.ScatterParms.CG(iGroup), ResidY)
+                            ResidY = FitRoutines.BackTransformY(SPIT.ScatterParms.CurveFit.FPT.YTransNo, ResidY)
+                            If SPIT.ScatterParms.CurveFit.Bias <> 0 Then
+                              ResidY = FitRoutines.ApplyBiasTransform(SPIT.ScatterParms.CurveFit.FPT.YTransNo, ResidY, SPIT.ScatterParms.CG(iGroup).Sgm2, SPIT.ScatterParms.CG(iGroup).LogSgm2)
                             End If
                             .GlyphAdvances(I) = SUB_Group.Runs(0).Entries(iGroup).GlyphAdvances(I)
                             .GlyphOffsets(I) = ResidY
                           Case = 2
-                            Call ComputeFitValues(PI, SPIT.ScatterParms.CF)
+                            Call ComputeFitValues(PI, SPIT.ScatterParms.CurveFit)
                             .GlyphAdvances(I) = SUB_Group.Runs(0).Entries(iGroup).GlyphAdvances(I)
                             .GlyphOffsets(I) = PI.FVal
                           Case = 1
-                            Call ComputeStandardErrorBounds(PI, SPIT.ScatterParms.CF)
+                            Call ComputeStandardErrorBounds(PI, SPIT.ScatterParms.CurveFit)
                             .GlyphAdvances(I) = SUB_Group.Runs(0).Entries(iGroup).GlyphAdvances(I)
                             .GlyphOffsets(I) = PI.FVal
                           Case = 3
-                            Call ComputeConfidenceBounds(PI, SPIT.ScatterParms.CF)
+                            Call ComputeConfidenceBounds(PI, SPIT.ScatterParms.CurveFit)
                             .GlyphAdvances(I) = SUB_Group.Runs(0).Entries(iGroup).GlyphAdvances(I)
                             .GlyphOffsets(I) = PI.FVal
                         End Select
                       Case = 2
                         .LineBaselines(I) = TempX
-                        Select Case SPIT.ScatterParms.CF.FPT.RoutineSet
+                        Select Case SPIT.ScatterParms.CurveFit.FPT.RoutineSet
                           Case = 0
-                            Call EvaluateModel(TempX, SPIT.ScatterParms.CF.FPT.ModelType, SPIT.ScatterParms.CG(iGroup), ResidY)
+                            Call EvaluateModel(TempX, SPIT.ScatterParms.CurveFit.FPT.ModelType, SPIT.ScatterParms.CG(iGroup), ResidY)
                             .LineBaselines(I) = TempX
                             .GlyphAdvances(I) = SUB_Group.Runs(0).Entries(iGroup).GlyphAdvances(I)
                             .GlyphOffsets(I) = ResidY
                           Case = 2
-                            Call ComputeFitValues(PI, SPIT.ScatterParms.CF)
+                            Call ComputeFitValues(PI, SPIT.ScatterParms.CurveFit)
                             .GlyphAdvances(I) = SUB_Group.Runs(0).Entries(iGroup).GlyphAdvances(I)
                             .GlyphOffsets(I) = PI.FVal
                           Case = 1
-                            Call ComputeStandardErrorBounds(PI, SPIT.ScatterParms.CF)
+                            Call ComputeStandardErrorBounds(PI, SPIT.ScatterParms.CurveFit)
                             .GlyphAdvances(I) = SUB_Group.Runs(0).Entries(iGroup).GlyphAdvances(I)
                             .GlyphOffsets(I) = PI.YTran
                           Case = 3
-                            Call ComputeConfidenceBounds(PI, SPIT.ScatterParms.CF)
+                            Call ComputeConfidenceBounds(PI, SPIT.ScatterParms.CurveFit)
                             .GlyphAdvances(I) = SUB_Group.Runs(0).Entries(iGroup).GlyphAdvances(I)
                             .GlyphOffsets(I) = PI.YTran
                         End Select
@@ -525,8 +525,8 @@ Partial Module CurveModels
           End Select
         End If
 
-        SPT.PD.N = TX
-        SPT.PD.LogScale(SPT.PD.iX) = SPT.Axis(2).Scale
+        SPT.PD.PointCount = TX
+        SPT.PD.LogScale(SPT.PD.IndexX) = SPT.Axis(2).Scale
         SPT.Axis(2).Ref.DataMax = Xmax
         SPT.Axis(2).Ref.DataMin = XMin
         SPT.Axis(3).Ref.DataMax = Xmax
@@ -623,19 +623,19 @@ Partial Module CurveModels
               For I = 1 To SPT.CLInd.NumCalcs
                 ReDim PIL.P_V(SPT.PD.NumGroups)
                 PIL.XVal = PIL.XVal + Gap
-                PIL.XTran = FitRoutines.ForwardTransformX(SPIT.ScatterParms.CF.FPT.XTransNo, PIL.XVal)
+                PIL.XTran = FitRoutines.ForwardTransformX(SPIT.ScatterParms.CurveFit.FPT.XTransNo, PIL.XVal)
 
                 ' With FuncType 1 the fit receives the forward-transformed X, and with FuncType 2
                 ' it receives raw X. In both cases the stored X is the untransformed XVal.
-                Select Case SPIT.ScatterParms.CF.FPT.FuncType
+                Select Case SPIT.ScatterParms.CurveFit.FPT.FuncType
                   Case = 1
                     For iGroup2 = 1 To SPT.PD.NumGroups
                       ' Groups with no observations were given empty arrays above and are skipped.
                       ' Writing into them would run past their bounds.
                       If SPT.GroupCount(iGroup2) > 0 Then
-                        Select Case SPIT.ScatterParms.CF.FPT.RoutineSet
+                        Select Case SPIT.ScatterParms.CurveFit.FPT.RoutineSet
                           Case = 0
-                            Call FitRoutines.UpdatePlotPoint(iGroup2, 1, PIL.XTran, PIL, SPIT.ScatterParms.CF, SPIT.ScatterParms.CG(iGroup2))
+                            Call FitRoutines.UpdatePlotPoint(iGroup2, 1, PIL.XTran, PIL, SPIT.ScatterParms.CurveFit, SPIT.ScatterParms.CG(iGroup2))
                             With SUB_Group.Runs(SPT.RegLine.ID).Entries(iGroup2)
                               .LineBaselines(I) = PIL.XVal
                               .GlyphAdvances(I) = PIL.P_V(iGroup2).Yhat
@@ -646,7 +646,7 @@ Partial Module CurveModels
                               .GlyphOffsets(I) = PIL.P_V(iGroup2).UCL
                             End With
                           Case = 2
-                            Call ComputeFitValues(PIL, SPIT.ScatterParms.CF)
+                            Call ComputeFitValues(PIL, SPIT.ScatterParms.CurveFit)
                             With SUB_Group.Runs(SPT.RegLine.ID).Entries(iGroup2)
                               .LineBaselines(I) = PIL.XVal
                               .GlyphAdvances(I) = PIL.YRaw
@@ -657,7 +657,7 @@ Partial Module CurveModels
                               .GlyphOffsets(I) = PIL.UPL
                             End With
                           Case = 1
-                            Call ComputeStandardErrorBounds(PIL, SPIT.ScatterParms.CF)
+                            Call ComputeStandardErrorBounds(PIL, SPIT.ScatterParms.CurveFit)
                             With SUB_Group.Runs(SPT.RegLine.ID).Entries(iGroup2)
                               .LineBaselines(I) = PIL.XVal
                               .GlyphAdvances(I) = PIL.YRaw
@@ -668,7 +668,7 @@ Partial Module CurveModels
                               .GlyphOffsets(I) = PIL.UPL
                             End With
                           Case = 3
-                            Call ComputeConfidenceBounds(PIL, SPIT.ScatterParms.CF)
+                            Call ComputeConfidenceBounds(PIL, SPIT.ScatterParms.CurveFit)
                             With SUB_Group.Runs(SPT.RegLine.ID).Entries(iGroup2)
                               .LineBaselines(I) = PIL.XVal
                               .GlyphAdvances(I) = PIL.YRaw
@@ -685,9 +685,9 @@ Partial Module CurveModels
                   Case = 2
                     For iGroup = 1 To SPT.PD.NumGroups
                       If SPT.GroupCount(iGroup) > 0 Then
-                        Select Case SPIT.ScatterParms.CF.FPT.RoutineSet
+                        Select Case SPIT.ScatterParms.CurveFit.FPT.RoutineSet
                           Case = 0
-                            Call FitRoutines.UpdatePlotPoint(iGroup, 1, PIL.XVal, PIL, SPIT.ScatterParms.CF, SPIT.ScatterParms.CG(iGroup))
+                            Call FitRoutines.UpdatePlotPoint(iGroup, 1, PIL.XVal, PIL, SPIT.ScatterParms.CurveFit, SPIT.ScatterParms.CG(iGroup))
                             With SUB_Group.Runs(SPT.RegLine.ID).Entries(iGroup)
                               .LineBaselines(I) = PIL.XVal
                               .GlyphAdvances(I) = PIL.P_V(iGroup).Yhat
@@ -699,7 +699,7 @@ Partial Module CurveModels
                             End With
                           Case = 2
                             PIL.XTran = PIL.XVal
-                            Call ComputeFitValues(PIL, SPIT.ScatterParms.CF)
+                            Call ComputeFitValues(PIL, SPIT.ScatterParms.CurveFit)
                             With SUB_Group.Runs(SPT.RegLine.ID).Entries(iGroup)
                               .LineBaselines(I) = PIL.XVal
                               .GlyphAdvances(I) = PIL.FVal
@@ -711,7 +711,7 @@ Partial Module CurveModels
                             End With
                           Case = 1
                             PIL.XTran = PIL.XVal
-                            Call ComputeStandardErrorBounds(PIL, SPIT.ScatterParms.CF)
+                            Call ComputeStandardErrorBounds(PIL, SPIT.ScatterParms.CurveFit)
                             With SUB_Group.Runs(SPT.RegLine.ID).Entries(iGroup)
                               .LineBaselines(I) = PIL.XVal
                               .GlyphAdvances(I) = PIL.FVal
@@ -723,7 +723,7 @@ Partial Module CurveModels
                             End With
                           Case = 3
                             PIL.XTran = PIL.XVal
-                            Call ComputeConfidenceBounds(PIL, SPIT.ScatterParms.CF)
+                            Call ComputeConfidenceBounds(PIL, SPIT.ScatterParms.CurveFit)
                             With SUB_Group.Runs(SPT.RegLine.ID).Entries(iGroup)
                               .LineBaselines(I) = PIL.XVal
                               .GlyphAdvances(I) = PIL.FVal
@@ -746,7 +746,7 @@ Partial Module CurveModels
                 ReDim PIL.P_V(SPT.PD.NumGroups)
                 PIL.XVal = PIL.XVal + Gap
                 PIL.XTran = FitRoutines.ForwardTransformX(6, PIL.XVal)
-                If SPIT.ScatterParms.CF.FPT.FuncType = 1 Then
+                If SPIT.ScatterParms.CurveFit.FPT.FuncType = 1 Then
                   FitX = PIL.XTran
                 Else
                   FitX = PIL.XVal
@@ -795,7 +795,7 @@ Partial Module CurveModels
         SPT.Axis(1).Ref.DataMin = YMin
 
         Call AxisScaling.SetAxisLines(SPT)
-        SPT.PD.LogScale(SPT.PD.iY) = SPT.Axis(0).Scale
+        SPT.PD.LogScale(SPT.PD.IndexY) = SPT.Axis(0).Scale
 
         Call PlotFormFactory.ApplyAxisScale(SPT.Axis(0), SPT.Axis(1), _
         YMin, YMax, False)
@@ -844,10 +844,10 @@ Partial Module CurveModels
 
         ' Axis text is measured against the metafile graphics before layout, because
         ' LayoutScatterPlot positions the axes from these sizes.
-        Call AxisHelper.MeasureAxisText(SPT.Axis(0), Graph, 0)
-        Call AxisHelper.MeasureAxisText(SPT.Axis(1), Graph, 0)
-        Call AxisHelper.MeasureAxisText(SPT.Axis(3), Graph, 0)
-        Call AxisHelper.MeasureAxisText(SPT.Axis(2), Graph, 0)
+        Call ForestPlotRenderer.MeasureAxisLabels(SPT.Axis(0), Graph, 0)
+        Call ForestPlotRenderer.MeasureAxisLabels(SPT.Axis(1), Graph, 0)
+        Call ForestPlotRenderer.MeasureAxisLabels(SPT.Axis(3), Graph, 0)
+        Call ForestPlotRenderer.MeasureAxisLabels(SPT.Axis(2), Graph, 0)
 
         Call PlotFormFactory.BuildExtraLines(SPT.NumExtraLines, SPT.ExtraLines, SPT.ExtraLineAddEnds, SPT.GridLine1(0), SPT.GridLine2(0), SPT.GridLine1(1), SPT.GridLine2(1))
 
@@ -857,7 +857,7 @@ Partial Module CurveModels
         ShowLegendLines = False
         If (SPT.RegLine.Active And SPT.Legend.TextLabels(1).Show) <> 0 Then ShowLegendLines = True
         If (SPT.ResidLine.Active And SPT.Legend.TextLabels(2).Show) <> 0 Then ShowLegendLines = True
-        If SPIT.ScatterParms.CF.FPT.NoCI = 0 Then
+        If SPIT.ScatterParms.CurveFit.FPT.NoCI = 0 Then
           If (SPT.CLInd.Active And SPT.Legend.TextLabels(3).Show) <> 0 Then ShowLegendLines = True
         End If
         If (SPT.Loess.Active And SPT.Legend.TextLabels(4).Show) <> 0 Then ShowLegendLines = True
@@ -1175,7 +1175,7 @@ Partial Module CurveModels
             Case = 35
               ' CI lines are drawn only when NoCI is 0. The lower and upper bounds are drawn as
               ' two separate curves.
-              If (SPT.CLInd.Active And (SPIT.ScatterParms.CF.FPT.NoCI = 0)) <> 0 Then
+              If (SPT.CLInd.Active And (SPIT.ScatterParms.CurveFit.FPT.NoCI = 0)) <> 0 Then
                 For iGroup = 1 To SUB_Group.Runs(SPT.CLInd.ID).Level
                   If SPT.GroupCount(iGroup) > 0 Then
                     With SUB_Group.Runs(SPT.CLInd.ID).Entries(iGroup)
@@ -1190,7 +1190,7 @@ Partial Module CurveModels
                 End If
               End If
             Case = 15
-              If (SPT.CLIndFill.Active And (SPIT.ScatterParms.CF.FPT.NoCI = 0)) <> 0 Then
+              If (SPT.CLIndFill.Active And (SPIT.ScatterParms.CurveFit.FPT.NoCI = 0)) <> 0 Then
                 For iGroup = 1 To SUB_Group.Runs(SPT.CLIndFill.ID).Level
                   If SPT.GroupCount(iGroup) > 0 Then
                     With SUB_Group.Runs(SPT.CLIndFill.ID).Entries(iGroup)

@@ -38,7 +38,7 @@ Partial Module PlotTypes
 			' discarded.
 			ReDim GridLine1(1), GridLine2(1)
 
-			Legend.AllocateArrays()
+			Legend.InitializeMargins()
 			Labs.AllocateArrays()
 
 			PlotData.AllocateArrays()
@@ -212,10 +212,10 @@ Partial Module PlotTypes
 			Next i
 
 			Legend.NumGLab = NumSyms
-			ReDim Legend.GLab(Legend.NumGLab)
+			ReDim Legend.GroupLabels(Legend.NumGLab)
 			' Index 0 is included, so NumGLab + 1 entries are configured.
 			For j = 0 To Legend.NumGLab
-				PlotRenderer3.ConfigureLegendGroup(1, j, Legend.GLab(j))
+				PlotRenderer3.ConfigureLegendGroup(1, j, Legend.GroupLabels(j))
 			Next j
 
 			Legend.GLabUseActualSymSize = 1
@@ -227,18 +227,18 @@ Partial Module PlotTypes
 
 			' 19 gives TLab(0..19). Entries 1-19 receive their texts further down.
 			Legend.NumTLab = 19
-			ReDim Legend.TLab(Legend.NumTLab)
+			ReDim Legend.TextLabels(Legend.NumTLab)
 			For k = 0 To Legend.NumTLab
-				PlotRenderer3.ConfigureLegendGroup(2, k, Legend.TLab(k))
+				PlotRenderer3.ConfigureLegendGroup(2, k, Legend.TextLabels(k))
 			Next k
 
 			Legend.VLabColorSource = 0
 			Legend.VLabWidthSource = 0
 
 			Legend.NumVLab = 1
-			ReDim Legend.VLab(Legend.NumVLab)
+			ReDim Legend.ValueLabels2(Legend.NumVLab)
 			For hj = 0 To Legend.NumVLab
-				PlotRenderer3.ConfigureLegendGroup(3, hj, Legend.VLab(hj))
+				PlotRenderer3.ConfigureLegendGroup(3, hj, Legend.ValueLabels2(hj))
 			Next hj
 
 			Legend.SLabColorSource = 0
@@ -246,9 +246,9 @@ Partial Module PlotTypes
 			Legend.SLabDisplayAsSquares = 0
 
 			Legend.NumSLab = 1
-			ReDim Legend.SLab(Legend.NumSLab)
+			ReDim Legend.SymbolLabels(Legend.NumSLab)
 			For i = 0 To Legend.NumSLab
-				PlotRenderer3.ConfigureLegendGroup(4, i, Legend.SLab(i))
+				PlotRenderer3.ConfigureLegendGroup(4, i, Legend.SymbolLabels(i))
 			Next i
 
 			' These texts write into TLab entries created by the ReDim at 199. ReDim without
@@ -256,29 +256,29 @@ Partial Module PlotTypes
 			' 33 label TLab(1) "Linear Regression"; all other subtypes use "Regression Line".
 			' TLab(0) gets no text here.
 			If inputPlotSubType = 32 Or inputPlotSubType = 33 Then
-				Legend.TLab(1).TxT.Text = "Linear Regression"
+				Legend.TextLabels(1).TxT.Text = "Linear Regression"
 			Else
-				Legend.TLab(1).TxT.Text = "Regression Line"
+				Legend.TextLabels(1).TxT.Text = "Regression Line"
 			End If
 
-			Legend.TLab(2).TxT.Text = "Line of Agreement"
-			Legend.TLab(3).TxT.Text = "Offset Line"
-			Legend.TLab(4).TxT.Text = "Slope Line"
-			Legend.TLab(5).TxT.Text = "Linear Regression Line"
-			Legend.TLab(6).TxT.Text = "Robust Regression Line"
-			Legend.TLab(7).TxT.Text = "Orthogonal Regression Line"
-			Legend.TLab(8).TxT.Text = "Polynomial"
-			Legend.TLab(9).TxT.Text = "95% C.I. for Individuals"
-			Legend.TLab(10).TxT.Text = "95% Confidence Band"
-			Legend.TLab(11).TxT.Text = "Loess"
-			Legend.TLab(12).TxT.Text = "Spline"
-			Legend.TLab(13).TxT.Text = "Median Smooth"
-			Legend.TLab(14).TxT.Text = "Connecting Line"
-			Legend.TLab(15).TxT.Text = "Deming Regression"
-			Legend.TLab(16).TxT.Text = "Conf. Interval of Mean"
-			Legend.TLab(17).TxT.Text = "Conf. Interval of Best Fit"
-			Legend.TLab(18).TxT.Text = "95% Conf. Ellipse"
-			Legend.TLab(19).TxT.Text = "Mean & Limits of Agreement"
+			Legend.TextLabels(2).TxT.Text = "Line of Agreement"
+			Legend.TextLabels(3).TxT.Text = "Offset Line"
+			Legend.TextLabels(4).TxT.Text = "Slope Line"
+			Legend.TextLabels(5).TxT.Text = "Linear Regression Line"
+			Legend.TextLabels(6).TxT.Text = "Robust Regression Line"
+			Legend.TextLabels(7).TxT.Text = "Orthogonal Regression Line"
+			Legend.TextLabels(8).TxT.Text = "Polynomial"
+			Legend.TextLabels(9).TxT.Text = "95% C.I. for Individuals"
+			Legend.TextLabels(10).TxT.Text = "95% Confidence Band"
+			Legend.TextLabels(11).TxT.Text = "Loess"
+			Legend.TextLabels(12).TxT.Text = "Spline"
+			Legend.TextLabels(13).TxT.Text = "Median Smooth"
+			Legend.TextLabels(14).TxT.Text = "Connecting Line"
+			Legend.TextLabels(15).TxT.Text = "Deming Regression"
+			Legend.TextLabels(16).TxT.Text = "Conf. Interval of Mean"
+			Legend.TextLabels(17).TxT.Text = "Conf. Interval of Best Fit"
+			Legend.TextLabels(18).TxT.Text = "95% Conf. Ellipse"
+			Legend.TextLabels(19).TxT.Text = "Mean & Limits of Agreement"
 
 			' Line gets indices 0 and 1, but only Line(1) is configured. Line(0) stays at its
 			' default.
@@ -448,10 +448,10 @@ Partial Module PlotTypes
 			End Select
 			' Each fill is configured whether it is active or not, so switching Active on later
 			' shows it with these styles.
-			CLIndFill.Configure(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
+			CLIndFill.Initialize(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
 
 			DemingRegFill.Active = CType(Enums._YesNo.No, Enums._YesNo)
-			DemingRegFill.Configure(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.Group, Color.Yellow, 80)
+			DemingRegFill.Initialize(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.Group, Color.Yellow, 80)
 
 			' This must match the DemingCLMeanLine condition above.
 			If inputPlotSubType = 33 Or inputPlotSubType = 32 Then
@@ -459,31 +459,31 @@ Partial Module PlotTypes
 			Else
 				DemingCLMeanFill.Active = CType(Enums._YesNo.Yes, Enums._YesNo)
 			End If
-			DemingCLMeanFill.Configure(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.Group, Color.Yellow, 80)
+			DemingCLMeanFill.Initialize(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.Group, Color.Yellow, 80)
 
 			CLMeanFill.Active = CType(Enums._YesNo.No, Enums._YesNo)
-			CLMeanFill.Configure(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
+			CLMeanFill.Initialize(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
 
 			ConBandFill.Active = CType(Enums._YesNo.No, Enums._YesNo)
-			ConBandFill.Configure(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
+			ConBandFill.Initialize(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
 
 			ProbEllipseFill.Active = CType(Enums._YesNo.No, Enums._YesNo)
-			ProbEllipseFill.Configure(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
+			ProbEllipseFill.Initialize(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
 
 			RegFill.Active = CType(Enums._YesNo.No, Enums._YesNo)
-			RegFill.Configure(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
+			RegFill.Initialize(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
 
 			PolyFill.Active = CType(Enums._YesNo.No, Enums._YesNo)
-			PolyFill.Configure(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
+			PolyFill.Initialize(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
 
 			LoessFill.Active = CType(Enums._YesNo.No, Enums._YesNo)
-			LoessFill.Configure(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
+			LoessFill.Initialize(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
 
 			SplineFill.Active = CType(Enums._YesNo.No, Enums._YesNo)
-			SplineFill.Configure(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
+			SplineFill.Initialize(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
 
 			MedSmoothFill.Active = CType(Enums._YesNo.No, Enums._YesNo)
-			MedSmoothFill.Configure(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
+			MedSmoothFill.Initialize(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
 
 			' The connecting-line fill starts on only for subtype 22.
 			Select Case inputPlotSubType
@@ -493,7 +493,7 @@ Partial Module PlotTypes
 					ConnFill.Active = Enums._YesNo.No
 			End Select
 
-			ConnFill.Configure(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
+			ConnFill.Initialize(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, Color.Yellow, 80)
 
 			Loess.Active = 0
 			Loess.Line.Configure(Enums._ObjectNumType.Group, Enums._ObjectFormatSource.SingleBase, 2, 0, 0, 1, 1, Color.Black)
@@ -695,7 +695,7 @@ Partial Module PlotTypes
 				.Label.InitNormalText10(1, "")
 				.Label.ApplyLayoutPreset(11)
 
-				.Format.Reset(0)
+				.Format.SetDefaults(0)
 				.Characters = 8
 
 				.NumRefs = 0
@@ -739,7 +739,7 @@ Partial Module PlotTypes
 				.Label.InitNormalText10(1, "")
 				.Label.ApplyLayoutPreset(12)
 
-				.Format.Reset(0)
+				.Format.SetDefaults(0)
 				.Characters = 8
 
 				.NumRefs = 0
@@ -757,16 +757,16 @@ Partial Module PlotTypes
 				.Ref.Label.Active = 0
 			End With
 
-			Axis(0).GridMajor.SetActive(0)
-			Axis(0).GridMinor.SetActive(0)
-			Axis(1).GridMajor.SetActive(0)
-			Axis(1).GridMinor.SetActive(0)
+			Axis(0).GridMajor.ApplyPreset(0)
+			Axis(0).GridMinor.ApplyPreset(0)
+			Axis(1).GridMajor.ApplyPreset(0)
+			Axis(1).GridMinor.ApplyPreset(0)
 
 			' Grids are switched on for Axis(2) and Axis(3) and off for Axis(0) and Axis(1).
-			Axis(2).GridMajor.SetActive(1)
-			Axis(2).GridMinor.SetActive(1)
-			Axis(3).GridMajor.SetActive(1)
-			Axis(3).GridMinor.SetActive(1)
+			Axis(2).GridMajor.ApplyPreset(1)
+			Axis(2).GridMinor.ApplyPreset(1)
+			Axis(3).GridMajor.ApplyPreset(1)
+			Axis(3).GridMinor.ApplyPreset(1)
 
 			SunFlower.Active = 0
 			SunFlower.NumXBins = 10

@@ -767,7 +767,7 @@ Friend Module DendrogramRenderer
         '       Default values for parameters
         '
         Dendro.Meta.InitializeAxes(Dendro.PlotData.Orientation)
-        Dendro.PlotData.ResetArrays()
+        Dendro.PlotData.AllocateArrays()
 
         '     Set axis labels to default string
         '
@@ -908,7 +908,7 @@ Friend Module DendrogramRenderer
                 AxisScaling.SetAxisSideFlags(Dendro.Axis(Dendro.Meta.LowGroup).Line.Active, Dendro.Axis(Dendro.Meta.LowGroup).Ref.Active, Dendro.Meta.ShowAxis(Dendro.Meta.LoNum), Dendro.Meta.ShowAxis(Dendro.Meta.HiNum))
                 AxisScaling.SetAxisSideFlags(Dendro.Axis(Dendro.Meta.LoNum).Line.Active, Dendro.Axis(Dendro.Meta.LoNum).Ref.Active, Dendro.Meta.ShowAxis(Dendro.Meta.LowGroup), Dendro.Meta.ShowAxis(Dendro.Meta.HighGroup))
 
-                Dendro.PlotData.N = DData.NumRows
+                Dendro.PlotData.PointCount = DData.NumRows
                 Dendro.PlotData.LogScale(x) = Dendro.Axis(Dendro.Meta.HighGroup).Scale
                 Dendro.PlotData.LogScale(y) = Dendro.Axis(Dendro.Meta.LoNum).Scale
 
@@ -969,10 +969,10 @@ Friend Module DendrogramRenderer
                 Dim Comment As String = ""
                 '  Label Grid Lines, Set line styles and widths
                 '
-                AxisHelper.LabelGridLines(Dendro.Axis(Dendro.Meta.LoNum), G, 0.0#)
-                AxisHelper.LabelGridLines(Dendro.Axis(Dendro.Meta.HiNum), G, 0.0#)
-                AxisHelper.LabelGridLines(Dendro.Axis(Dendro.Meta.LowGroup), G, 0.0#)
-                AxisHelper.LabelGridLines(Dendro.Axis(Dendro.Meta.HighGroup), G, 0.0#)
+                ForestPlotRenderer.MeasureAxisLabels(Dendro.Axis(Dendro.Meta.LoNum), G, 0.0#)
+                ForestPlotRenderer.MeasureAxisLabels(Dendro.Axis(Dendro.Meta.HiNum), G, 0.0#)
+                ForestPlotRenderer.MeasureAxisLabels(Dendro.Axis(Dendro.Meta.LowGroup), G, 0.0#)
+                ForestPlotRenderer.MeasureAxisLabels(Dendro.Axis(Dendro.Meta.HighGroup), G, 0.0#)
 
                 '    Define Extra Lines
                 '
@@ -1246,7 +1246,7 @@ Friend Module DendrogramRenderer
         '
         '     N           - Number of lines on plot
         '
-        If Dendro.PlotData.N < 2 Then
+        If Dendro.PlotData.PointCount < 2 Then
             Exit Sub
         End If
         Dim i As Integer
@@ -2129,7 +2129,7 @@ Friend Module DendrogramRenderer
                                 'Line up left side of title with first symbol position
                                 Dim EntryWidth As Single = Dendro.Legend.Entry(Dendro.Legend.EntryId).WidthEntry
                                 Dim HortPos As Single = Dendro.Legend.Left + Dendro.Legend.MarginInside(0) + Dendro.Legend.Entry(Dendro.Legend.EntryId).HortSymbol
-                                PlotFormFactory.DrawText(TitleTemp, EntryWidth, Height, CInt(HortPos), TopLine, 1, G)
+                                PlotFormFactory.DrawTextLine(TitleTemp, EntryWidth, Height, CInt(HortPos), TopLine, 1, G)
                                 If Dendro.Legend.Orientation = 0 Then TopLine = CInt(TopLine + Height)
                             End If
                             If Dendro.Legend.Orientation = 1 Then TopLine = CInt(TopLine + Dendro.Legend.Entry(Dendro.Legend.EntryId).MaxTitleHeight)
@@ -2149,7 +2149,7 @@ Friend Module DendrogramRenderer
                             End If
 
                             Dim Location As Integer = CInt(YPosText)
-                            PlotFormFactory.DrawText(Temp, TWidth, SpacingVert, Location, YPosDash, 1, G)
+                            PlotFormFactory.DrawTextLine(Temp, TWidth, SpacingVert, Location, YPosDash, 1, G)
                             AxisHelper.DrawSymbol(PtGroup, YPosSym, XPosDash, G)
                     End Select
 
@@ -2201,7 +2201,7 @@ Friend Module DendrogramRenderer
         DendroParms.ClusterLine.Line.ConfigureDetailed(_ObjectNumType.Group, _ObjectFormatSource.Multiple, 1, 0, 0, 0, 1, Color.Blue)
         DendroParms.ClusterLine.LineAddEnds.SetActive(0)
 
-        DendroParms.ClusterFill.Configure(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 90)
+        DendroParms.ClusterFill.Initialize(_ObjectNumType.Group, _ObjectFormatSource.Group, Color.Yellow, 90)
 
         DendroParms.NonClusterLine.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
         DendroParms.NonClusterLineAddEnds.SetActive(0)

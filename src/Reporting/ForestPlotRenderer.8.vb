@@ -33,7 +33,7 @@ Partial Module ForestPlotRenderer
             With AverageSymbol
                 .ConfigureSymbol(-5, Drawing.Color.Yellow)
             End With
-            AverageLine.Initialize(_ObjectNumType.One, _LineDirection.Diagonal, 1, Drawing.Color.Black)
+            AverageLine.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 1, Drawing.Color.Black)
             AverageLineAddEnds.SetActive(0)
             ShowOrdered = 1
             ShowOrderByGroups = 1
@@ -62,7 +62,7 @@ Partial Module ForestPlotRenderer
             ' Legend, Labs, PlotData and Meta are reset before their fields are assigned below.
             ' Any field set before its reset may be overwritten by it.
             With Legend
-                .Reset()
+                .InitializeMargins()
             End With
 
             With Labs
@@ -70,11 +70,11 @@ Partial Module ForestPlotRenderer
             End With
 
             With PlotData
-                .Reset()
+                .AllocateArrays()
             End With
 
             With Meta
-                .Reset()
+                .AllocateArrays()
             End With
 
             DataLimits.Version = 0
@@ -146,7 +146,7 @@ Partial Module ForestPlotRenderer
                 .Orientation = 1
                 .DataWidth = 500
                 .DataHeight = 500
-                .BackgroundFrame.Initialize(_ObjectNumType.One, _LineDirection.Diagonal, 4, Drawing.Color.Black)
+                .BackgroundFrame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 4, Drawing.Color.Black)
                 .BackgroundFrameAddEnds.SetActive(0)
                 .BackgroundFill.Initialize(Drawing.Color.White)
                 .InteriorFill.Initialize(Drawing.Color.White)
@@ -178,19 +178,19 @@ Partial Module ForestPlotRenderer
             PlotData.Margin(0) = 12
             PlotData.Margin(1) = 30
 
-            DataLabelFormat.Initialize(0)
-            DataLabelFormatPct.Initialize(2)
+            DataLabelFormat.SetDefaults(0)
+            DataLabelFormatPct.SetDefaults(2)
             DataLabelPosition = 0
             DataLabel.SetLabel(0, "")
-            DataLabel.SetFont(14)
+            DataLabel.ApplyLayoutPreset(14)
             DataLabelPct.SetLabel(0, "")
-            DataLabelPct.SetFont(14)
+            DataLabelPct.ApplyLayoutPreset(14)
 
             With Labs
                 .Title1(2).SetTitle(1, s)
-                .Title1(2).SetFont(13)
+                .Title1(2).ApplyLayoutPreset(13)
                 .Title2(2).SetTitle(0, "")
-                .Title2(2).SetFont(2)
+                .Title2(2).ApplyLayoutPreset(2)
             End With
 
             LabelSetup.ApplyDefaultTitles(Labs)
@@ -206,14 +206,14 @@ Partial Module ForestPlotRenderer
                     .EntryOrder(i) = i
                 Next i
                 .Fill.Initialize(Drawing.Color.White)
-                .Frame.Initialize(_ObjectNumType.One, _LineDirection.Diagonal, 1, Drawing.Color.Black)
+                .Frame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 1, Drawing.Color.Black)
                 .FrameAddEnds.SetActive(0)
 
                 s = StringTable.ReadString(564978)
                 .Label.SetText(1, s)
-                .Label.SetFont(5)
+                .Label.ApplyLayoutPreset(5)
                 .Label2.SetText(0, StringTable.ReadString(25166))
-                .Label2.SetFont(5)
+                .Label2.ApplyLayoutPreset(5)
                 .ShiftH = 0
                 .ShiftV = 0
                 .Width = 200
@@ -251,10 +251,10 @@ Partial Module ForestPlotRenderer
                     .GroupOrder(i) = i
                 Next i
                 .NumGLab = NumSyms
-                ReDim .GLab(.NumGLab)
+                ReDim .GroupLabels(.NumGLab)
 
                 For i = 0 To .NumGLab
-                    PlotRenderer3.ConfigureLegendGroup(1, i, .GLab(i))
+                    PlotRenderer3.ConfigureLegendGroup(1, i, .GroupLabels(i))
                 Next i
 
                 .GLabUseActualSymSize = 1
@@ -268,45 +268,45 @@ Partial Module ForestPlotRenderer
                 ' TLab(8) otherwise. The array size chosen here must cover those indices. Entry 0
                 ' is configured but gets no text.
                 .NumTLab = CellClassifier.ChooseByFlag(NumFactors, 4, 8)
-                ReDim .TLab(.NumTLab)
+                ReDim .TextLabels(.NumTLab)
 
                 For i = 0 To .NumTLab
-                    PlotRenderer3.ConfigureLegendGroup(2, i, .TLab(i))
+                    PlotRenderer3.ConfigureLegendGroup(2, i, .TextLabels(i))
                 Next i
 
                 If NumFactors = 1 Then
-                    .TLab(1).TxT.Text = StringTable.ReadString(565718)
-                    .TLab(2).TxT.Text = StringTable.ReadString(108694)
-                    .TLab(3).TxT.Text = StringTable.ReadString(565741)
-                    .TLab(4).TxT.Text = StringTable.ReadString(108516)
+                    .TextLabels(1).TxT.Text = StringTable.ReadString(565718)
+                    .TextLabels(2).TxT.Text = StringTable.ReadString(108694)
+                    .TextLabels(3).TxT.Text = StringTable.ReadString(565741)
+                    .TextLabels(4).TxT.Text = StringTable.ReadString(108516)
                 Else
-                    .TLab(1).TxT.Text = StringTable.ReadString(565718)
-                    .TLab(2).TxT.Text = StringTable.ReadString(108694)
-                    .TLab(3).TxT.Text = StringTable.ReadString(565741)
-                    .TLab(4).TxT.Text = StringTable.ReadString(565718)
-                    .TLab(5).TxT.Text = StringTable.ReadString(108694)
-                    .TLab(6).TxT.Text = StringTable.ReadString(565741)
+                    .TextLabels(1).TxT.Text = StringTable.ReadString(565718)
+                    .TextLabels(2).TxT.Text = StringTable.ReadString(108694)
+                    .TextLabels(3).TxT.Text = StringTable.ReadString(565741)
+                    .TextLabels(4).TxT.Text = StringTable.ReadString(565718)
+                    .TextLabels(5).TxT.Text = StringTable.ReadString(108694)
+                    .TextLabels(6).TxT.Text = StringTable.ReadString(565741)
 
-                    .TLab(7).TxT.Text = StringTable.ReadString(108516)
-                    .TLab(8).TxT.Text = StringTable.ReadString(108516)
+                    .TextLabels(7).TxT.Text = StringTable.ReadString(108516)
+                    .TextLabels(8).TxT.Text = StringTable.ReadString(108516)
                 End If
 
                 .VLabColorSource = 0
                 .VLabWidthSource = 0
                 .NumVLab = 1
-                ReDim .VLab(.NumVLab)
+                ReDim .ValueLabels2(.NumVLab)
                 For i = 0 To .NumVLab
-                    PlotRenderer3.ConfigureLegendGroup(3, i, .VLab(i))
+                    PlotRenderer3.ConfigureLegendGroup(3, i, .ValueLabels2(i))
                 Next i
 
                 .SLabColorSource = 0
                 .SLabUseActualSymSize = 1
                 .SLabDisplayAsSquares = 0
                 .NumSLab = 1
-                ReDim .SLab(.NumSLab)
+                ReDim .SymbolLabels(.NumSLab)
 
                 For i = 0 To .NumSLab
-                    PlotRenderer3.ConfigureLegendGroup(4, i, .SLab(i))
+                    PlotRenderer3.ConfigureLegendGroup(4, i, .SymbolLabels(i))
                 Next i
             End With
 
@@ -341,12 +341,12 @@ Partial Module ForestPlotRenderer
 
             ' The reference line is active by default and drawn horizontal with line ends enabled.
             ' CumLine uses the same style but starts inactive.
-            BarExtendLine.Line.Initialize(_ObjectNumType.One, _LineDirection.Horizontal, 1, Drawing.Color.DarkBlue)
+            BarExtendLine.Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Drawing.Color.DarkBlue)
             BarExtendLine.LineAddEnds.SetActive(1)
 
             CumLine.Active = 0
             CumLine.Txt = StringTable.ReadString(28406)
-            CumLine.Line.Initialize(_ObjectNumType.One, _LineDirection.Horizontal, 1, Drawing.Color.DarkBlue)
+            CumLine.Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Drawing.Color.DarkBlue)
             CumLine.LineAddEnds.SetActive(1)
 
             With GridLine1(1)
@@ -363,7 +363,7 @@ Partial Module ForestPlotRenderer
                     Case Else
                         .Txt = StringTable.ReadString(28406)
                 End Select
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Horizontal, 1, Drawing.Color.DarkBlue)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Drawing.Color.DarkBlue)
 
                 .LineAddEnds.SetActive(1)
             End With
@@ -371,21 +371,21 @@ Partial Module ForestPlotRenderer
             With GridLine2(1)
                 .Active = 0
                 .Txt = ""
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Horizontal, 1, Drawing.Color.DarkBlue)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Drawing.Color.DarkBlue)
                 .LineAddEnds.SetActive(1)
             End With
 
             With GridLine1(0)
                 .Active = 0
                 .Txt = ""
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.DarkRed)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.DarkRed)
                 .LineAddEnds.SetActive(1)
             End With
 
             With GridLine2(0)
                 .Active = 0
                 .Txt = ""
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.DarkRed)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.DarkRed)
                 .LineAddEnds.SetActive(1)
 
             End With
@@ -404,8 +404,8 @@ Partial Module ForestPlotRenderer
             With Axis(0)
                 .Active = 1
                 .CrossesAxis = ""
-                .TickMajor.Initialize(1, 1, 6, 0, Drawing.Color.Black)
-                .TickMinor.Initialize(0, 1, 3, 0, Drawing.Color.Black)
+                .TickMajor.ConfigureDefault(1, 1, 6, 0, Drawing.Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Drawing.Color.Black)
                 ' This switch uses the same subtype grouping as the data limits and the
                 ' reference-line texts. Ratio subtypes get Scale 2 and the others Scale 1. A new
                 ' subtype must be added to all of these switches consistently, or its range and
@@ -424,7 +424,7 @@ Partial Module ForestPlotRenderer
                 End Select
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 1
 
@@ -433,8 +433,8 @@ Partial Module ForestPlotRenderer
             With Axis(1)
                 .Active = 0
                 .CrossesAxis = ""
-                .TickMajor.Initialize(0, 1, 6, 0, Drawing.Color.Black)
-                .TickMinor.Initialize(0, 1, 3, 0, Drawing.Color.Black)
+                .TickMajor.ConfigureDefault(0, 1, 6, 0, Drawing.Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Drawing.Color.Black)
                 Select Case PlotSubType
                     Case _ForestSubType.Means
                         .Scale = 1
@@ -449,7 +449,7 @@ Partial Module ForestPlotRenderer
                 End Select
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 0
             End With
@@ -457,12 +457,12 @@ Partial Module ForestPlotRenderer
             With Axis(2)
                 .Active = 0
                 .CrossesAxis = ""
-                .TickMajor.Initialize(0, 1, 6, 0, Drawing.Color.Black)
-                .TickMinor.Initialize(0, 1, 3, 0, Drawing.Color.Black)
+                .TickMajor.ConfigureDefault(0, 1, 6, 0, Drawing.Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Drawing.Color.Black)
                 .Scale = 0
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 0
             End With
@@ -470,12 +470,12 @@ Partial Module ForestPlotRenderer
             With Axis(3)
                 .Active = 1
                 .CrossesAxis = ""
-                .TickMajor.Initialize(1, 1, 6, 0, Drawing.Color.Black)
-                .TickMinor.Initialize(0, 1, 3, 0, Drawing.Color.Black)
+                .TickMajor.ConfigureDefault(1, 1, 6, 0, Drawing.Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Drawing.Color.Black)
                 .Scale = 0
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Drawing.Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 1
             End With
@@ -486,20 +486,20 @@ Partial Module ForestPlotRenderer
             SetForestPlotLabelLayout(Me)
 
             Axis(0).Label.SetTitle(1, StringTable.ReadString(207165))
-            Axis(0).Label.SetFont(8)
-            Axis(0).Label.SetFont(6)
+            Axis(0).Label.ApplyLayoutPreset(8)
+            Axis(0).Label.ApplyLayoutPreset(6)
 
             Axis(1).Label.SetTitle(0, StringTable.ReadString(207165))
-            Axis(1).Label.SetFont(8)
-            Axis(1).Label.SetFont(7)
+            Axis(1).Label.ApplyLayoutPreset(8)
+            Axis(1).Label.ApplyLayoutPreset(7)
 
             Axis(2).Label.SetTitle(0, StringTable.ReadString(564971))
-            Axis(2).Label.SetFont(7)
-            Axis(2).Label.SetFont(8)
+            Axis(2).Label.ApplyLayoutPreset(7)
+            Axis(2).Label.ApplyLayoutPreset(8)
 
             Axis(3).Label.SetTitle(1, StringTable.ReadString(564971))
-            Axis(3).Label.SetFont(6)
-            Axis(3).Label.SetFont(8)
+            Axis(3).Label.ApplyLayoutPreset(6)
+            Axis(3).Label.ApplyLayoutPreset(8)
 
 
             With Axis(0)
@@ -521,9 +521,9 @@ Partial Module ForestPlotRenderer
                 .Ref.MinLineStr = ""
                 .Ref.MinRefPtStr = ""
                 .Ref.Label.SetLabelText(1, "")
-                .Ref.Label.SetFont(3)
-                .Ref.Label.SetFont(4)
-                .Ref.Format.Initialize(0)
+                .Ref.Label.ApplyLayoutPreset(3)
+                .Ref.Label.ApplyLayoutPreset(4)
+                .Ref.Format.SetDefaults(0)
                 .Ref.Characters = 8
                 .Ref.NumRefs = 0
                 ' With NumRefs = 0 the arrays still hold one slot, index 0, which is filled with
@@ -561,9 +561,9 @@ Partial Module ForestPlotRenderer
                 .Ref.MinLineStr = ""
                 .Ref.MinRefPtStr = ""
                 .Ref.Label.SetLabelText(1, "")
-                .Ref.Label.SetFont(4)
-                .Ref.Label.SetFont(3)
-                .Ref.Format.Initialize(0)
+                .Ref.Label.ApplyLayoutPreset(4)
+                .Ref.Label.ApplyLayoutPreset(3)
+                .Ref.Format.SetDefaults(0)
                 .Ref.Characters = 8
                 .Ref.NumRefs = 0
                 ReDim .Ref.RefValue(.Ref.NumRefs)
@@ -582,17 +582,17 @@ Partial Module ForestPlotRenderer
                 .Ref.Label.HortAlign(1) = 1
             End With
 
-            Axis(0).GridMajor.Initialize(0)
-            Axis(0).GridMinor.Initialize(0)
+            Axis(0).GridMajor.ApplyPreset(0)
+            Axis(0).GridMinor.ApplyPreset(0)
 
-            Axis(1).GridMajor.Initialize(0)
-            Axis(1).GridMinor.Initialize(0)
+            Axis(1).GridMajor.ApplyPreset(0)
+            Axis(1).GridMinor.ApplyPreset(0)
 
-            Axis(2).GridMajor.Initialize(1)
-            Axis(2).GridMinor.Initialize(1)
+            Axis(2).GridMajor.ApplyPreset(1)
+            Axis(2).GridMinor.ApplyPreset(1)
 
-            Axis(3).GridMajor.Initialize(1)
-            Axis(3).GridMinor.Initialize(1)
+            Axis(3).GridMajor.ApplyPreset(1)
+            Axis(3).GridMinor.ApplyPreset(1)
 
 
         End Sub

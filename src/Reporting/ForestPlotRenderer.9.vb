@@ -27,10 +27,10 @@ Partial Module ForestPlotRenderer
                 PlotRenderer3.ResetAxisParams(3, Axis)
                 ReDim GridLine1(1)
                 ReDim GridLine2(1)
-                Legend.Init()
+                Legend.InitializeMargins()
                 Labs.Init()
-                PlotData.Init()
-                Meta.Init()
+                PlotData.AllocateArrays()
+                Meta.AllocateArrays()
 
                 K += 1 : Version = CInt(NumberParser2.ParseNumericText(AR(K)))
                 K += 1 : NumFactors = CInt(NumberParser2.ParseNumericText(AR(K)))
@@ -75,9 +75,9 @@ Partial Module ForestPlotRenderer
                 ' ahead of the legend field.
                 CT = CellClassifier.ChooseByFlag(NumFactors, 3, 2)
 
-                K += 1 : Legend.AddFromClient(CT, AR(K), 17)
+                K += 1 : Legend.LoadLegend(CT, AR(K), 17)
 
-                K += 1 : Meta.AddFromClient(AR(K))
+                K += 1 : Meta.Deserialize(AR(K))
 
                 ' Order holds NumOrder + 1 values, indices 0..NumOrder, unlike Line. NumOrder = 3
                 ' reads four fields.
@@ -86,7 +86,7 @@ Partial Module ForestPlotRenderer
                     K += 1 : Order(I) = CInt(NumberParser2.ParseNumericText(AR(K)))
                 Next
 
-                K += 1 : PlotData.AddFromClient(AR(K))
+                K += 1 : PlotData.Parse(AR(K))
                 K += 1 : ExtraSymbols.AddFromClient(AR(K))
                 K += 1 : Xfactor = SpecialFunctions.ToDoubleOrDefault(NumberParser2.ParseNumericText(AR(K)), 0)
                 K += 1 : Yfactor = SpecialFunctions.ToDoubleOrDefault(NumberParser2.ParseNumericText(AR(K)), 0)
@@ -115,7 +115,7 @@ Partial Module ForestPlotRenderer
                 K += 1 : BarS.ShowSymbol = CInt(NumberParser2.ParseNumericText(AR(K)))
                 K += 1 : BarS.Stack = CInt(NumberParser2.ParseNumericText(AR(K)))
                 K += 1 : BarS.Border.AddFromClient(AR(K))
-                K += 1 : BarS.FillGroups.AddFromClient(AR(K))
+                K += 1 : BarS.FillGroups.Parse(AR(K))
                 K += 1 : BarS.Line.AddFromClient(AR(K))
                 K += 1 : BarS.SymGroups.AddFromClient(AR(K))
 
@@ -123,7 +123,7 @@ Partial Module ForestPlotRenderer
                 K += 1 : ShowAverageLine = CInt(NumberParser2.ParseNumericText(AR(K)))
 
                 K += 1 : AverageSymbol.AddFromClient(AR(K))
-                K += 1 : AverageLine.AddFromClient(AR(K))
+                K += 1 : AverageLine.Parse(AR(K))
                 K += 1 : AverageLineAddEnds.AddFromClient(AR(K))
                 K += 1 : ShowOrdered = CInt(NumberParser2.ParseNumericText(AR(K)))
                 K += 1 : ShowOrderByGroups = CInt(NumberParser2.ParseNumericText(AR(K)))
@@ -156,8 +156,8 @@ Partial Module ForestPlotRenderer
             Serialize &= Sep & Axis(1).GetToClient
             Serialize &= Sep & DataLabel.GetToClient
             Serialize &= Sep & DataLabelPct.GetToClient
-            Serialize &= Sep & DataLabelFormat.GetToClient
-            Serialize &= Sep & DataLabelFormatPct.GetToClient
+            Serialize &= Sep & DataLabelFormat.Serialize
+            Serialize &= Sep & DataLabelFormatPct.Serialize
             Serialize &= Sep & DataLabelPosition.ToString
             Serialize &= Sep & GapGroup.ToString
             Serialize &= Sep & GapSubgroup.ToString
@@ -174,12 +174,12 @@ Partial Module ForestPlotRenderer
             Serialize &= Sep & GridLine2(0).Serialize
             Serialize &= Sep & GridLine2(1).Serialize
             Serialize &= Sep & Labs.GetToClient
-            Serialize &= Sep & Legend.GetToClient
-            Serialize &= Sep & Meta.GetToClient
+            Serialize &= Sep & Legend.ToFingerprint
+            Serialize &= Sep & Meta.Serialize
             For I = 0 To NumOrder
                 Serialize &= Sep & Order(I).ToString
             Next
-            Serialize &= Sep & PlotData.GetToClient()
+            Serialize &= Sep & PlotData.ToDelimitedString()
             Serialize &= Sep & ExtraSymbols.GetToClient
             ' Double.ToString uses the current culture, and the reading side parses these doubles
             ' with NumberParser2.
@@ -205,7 +205,7 @@ Partial Module ForestPlotRenderer
             Serialize &= Sep & BarS.ShowSymbol.ToString
             Serialize &= Sep & BarS.Stack.ToString
             Serialize &= Sep & BarS.Border.GetToClient
-            Serialize &= Sep & BarS.FillGroups.GetToClient
+            Serialize &= Sep & BarS.FillGroups.Serialize
             Serialize &= Sep & BarS.Line.GetToClient
             Serialize &= Sep & BarS.SymGroups.GetToClient
 
@@ -213,7 +213,7 @@ Partial Module ForestPlotRenderer
             Serialize &= Sep & ShowAverageLine.ToString
 
             Serialize &= Sep & AverageSymbol.GetToClient
-            Serialize &= Sep & AverageLine.GetToClient
+            Serialize &= Sep & AverageLine.Serialize
             Serialize &= Sep & AverageLineAddEnds.GetToClient
             Serialize &= Sep & ShowOrdered.ToString
             Serialize &= Sep & ShowOrderByGroups.ToString

@@ -84,7 +84,7 @@ Partial Module HistogramAxis
             i = i + 1 : GridLine2(0).Parse(Tokens(i))
             i = i + 1 : GridLine2(1).Parse(Tokens(i))
             i = i + 1 : Labs.ParseFourTitles(Tokens(i))
-            i = i + 1 : Legend.ParseLegend(Tokens(i))
+            i = i + 1 : Legend.LoadLegend(3, Tokens(i))
             i = i + 1 : MeanLineHort.ParseLineFill(Tokens(i))
             i = i + 1 : Meta.Deserialize(Tokens(i))
             i = i + 1 : Normal.ParseLineFill(Tokens(i))
@@ -363,7 +363,7 @@ Partial Module HistogramAxis
                 BinUnitType = 1
                 VertHort = 1
                 Faces = 1
-                Histo.Border.Line.Initialize(_ObjectNumType.One, _LineDirection.Horizontal, 2, Color.Black)
+                Histo.Border.Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 2, Color.Black)
                 Histo.Border.LineAddEnds.Initialize(0)
                 Histo.FillG.Group(0).Fill.Initialize(Color.Yellow)
                 Histo.FillG.Group(0).Transparency = 70
@@ -541,7 +541,7 @@ Partial Module HistogramAxis
             Version = 0
             ActiveFill = 0
             ActiveLine = 0
-            Border.Line.Initialize(_ObjectNumType.One, _LineDirection.Diagonal, 2, Color.DarkRed)
+            Border.Line.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 2, Color.DarkRed)
             Border.LineAddEnds.Initialize(0)
             FillG.Group(0).Fill.Initialize(Color.LightSalmon)
             FillG.Group(0).Transparency = 0

@@ -23,7 +23,7 @@ Partial Module HistogramAxis
 
 		'Set the properties so that the file name
 		'field is defined and make sure that it is not an empty string
-		Histo.PlotDataSet.SetDefaults()
+		Histo.PlotDataSet.AllocateArrays()
 		' A nonzero result means the name is empty, so a metafile name is chosen before it is
 		' copied into Histo.
 		If PathHelper.IsEmptyName(SC.ScatterParms.MetaFileName) <> 0 Then
@@ -142,7 +142,7 @@ Partial Module HistogramAxis
 					Histo.Axis(3).Ref.DataMin = xmin
 
 					' Record the axis 2 scale as the x scale type of the data set.
-					Histo.PlotDataSet.LogScale(Histo.PlotDataSet.iX) = Histo.Axis(2).Scale
+					Histo.PlotDataSet.LogScale(Histo.PlotDataSet.IndexX) = Histo.Axis(2).Scale
 					PlotFormFactory.ApplyAxisScale(Histo.Axis(2), Histo.Axis(3), xmin, XMax, False)
 
 					ScaleHistogramAxes(r, Histo.HistoParameters, Histo.Axis(2), Histo.Axis(3))
@@ -228,7 +228,7 @@ Partial Module HistogramAxis
 					Histo.Axis(0).Ref.DataMin = MinInY
 					Histo.Axis(1).Ref.DataMax = MaxY
 					Histo.Axis(1).Ref.DataMin = MinInY
-					Histo.PlotDataSet.LogScale(Histo.PlotDataSet.iY) = Histo.Axis(0).Scale
+					Histo.PlotDataSet.LogScale(Histo.PlotDataSet.IndexY) = Histo.Axis(0).Scale
 					PlotFormFactory.ApplyAxisScale(Histo.Axis(0), Histo.Axis(1), MinInY, MaxY, False)
 					PlotRenderer3.ComputeAxisRange(Histo.Axis(0))
 					PlotRenderer3.ComputeAxisRange(Histo.Axis(1))
@@ -263,7 +263,7 @@ Partial Module HistogramAxis
 				SyncAxisVisibility(Histo)
 
 				' r here is the count kept by the last pass of the loop.
-				Histo.PlotDataSet.N = r
+				Histo.PlotDataSet.PointCount = r
 
 				' Load up the Labels that are used for the y-axis on the histograms.
 				Select Case Histo.HistoParameters.CumulativeScale
@@ -272,20 +272,20 @@ Partial Module HistogramAxis
 							Case 0 'Frequency
 								' The y label is set before the template filling below, so labels
 								' that refer to it pick up the new text.
-								SC.ScatterParms.Labels.Y = StringTable.ReadString(568275)
+								SC.ScatterParms.Labels.LabelY = StringTable.ReadString(568275)
 							Case 1 ' Percentage
-								SC.ScatterParms.Labels.Y = StringTable.ReadString(568294)
+								SC.ScatterParms.Labels.LabelY = StringTable.ReadString(568294)
 							Case 2 ' Proportion since scale = 2
-								SC.ScatterParms.Labels.Y = StringTable.ReadString(568353)
+								SC.ScatterParms.Labels.LabelY = StringTable.ReadString(568353)
 						End Select
 					Case 1
 						Select Case Histo.HistoParameters.HistoScale
 							Case 0 'Frequency
-								SC.ScatterParms.Labels.Y = StringTable.ReadString(568406)
+								SC.ScatterParms.Labels.LabelY = StringTable.ReadString(568406)
 							Case 1 ' Percentage
-								SC.ScatterParms.Labels.Y = StringTable.ReadString(568447)
+								SC.ScatterParms.Labels.LabelY = StringTable.ReadString(568447)
 							Case 2 ' Proportion since scale = 2
-								SC.ScatterParms.Labels.Y = StringTable.ReadString(568528)
+								SC.ScatterParms.Labels.LabelY = StringTable.ReadString(568528)
 						End Select
 				End Select
 
@@ -319,8 +319,8 @@ Partial Module HistogramAxis
 					Exit Sub
 				End If
 
-				AxisHelper.SetWorldAxis(Histo.Axis(0), G, 0.0#)
-				AxisHelper.SetWorldAxis(Histo.Axis(1), G, 0.0#)
+				ForestPlotRenderer.MeasureAxisLabels(Histo.Axis(0), G, 0.0#)
+				ForestPlotRenderer.MeasureAxisLabels(Histo.Axis(1), G, 0.0#)
 
 				'Meta and HP
 				LayoutAxisLabels(Histo.Axis(3), Histo.HistoParameters, G)

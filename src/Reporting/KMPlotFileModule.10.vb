@@ -127,13 +127,13 @@ Partial Friend Module KMPlotFileModule
                         .PlotLine.Parse(Cols(Col))
                         Col += 1 'IcolsPlotLineShades(R)
 
-                        .PlotLineShade.Deserialize(Cols(Col))
+                        .PlotLineShade.Parse(Cols(Col))
                         Col += 1 'IconfLevelLine(R)
 
                         .CLLine.Parse(Cols(Col))
                         Col += 1 'IconfLevelShade(R)
 
-                        .CLShade.Deserialize(Cols(Col))
+                        .CLShade.Parse(Cols(Col))
                     End With
                 Next
                 Col += 1 'IcolsCensorTick
@@ -208,7 +208,7 @@ Partial Friend Module KMPlotFileModule
             SaveToText &= OutDelim & GridLine2(0).Serialize
             SaveToText &= OutDelim & GridLine2(1).Serialize
             SaveToText &= OutDelim & Labs.SerializeFourTitles
-            SaveToText &= OutDelim & Legend.Serialize
+            SaveToText &= OutDelim & Legend.ToFingerprint
             SaveToText &= OutDelim & CInt(LegendLineSymSource).ToString
             SaveToText &= OutDelim & Meta.Serialize
             ' Display-order edits live in SubOrder, so they are copied back into Order at their

@@ -399,14 +399,14 @@ Partial Module KMPlotFileModule
             groupCount = SpecialFunctions.Minimum(numGroups, GlobalSettings.DefaultStartIndex)
             lastShown = 0
             For index = 1 To groupCount
-                If Not legend.GLab(index).Show = 0 And legend.GLab(index).ShowGroup = True Then
+                If Not legend.GroupLabels(index).Show = 0 And legend.GroupLabels(index).ShowGroup = True Then
                     lastShown = index
                 End If
             Next
             firstShown = 0
 
             For searchIndex = 1 To groupCount
-                If Not legend.GLab(searchIndex).Show = 0 And legend.GLab(searchIndex).ShowGroup = True Then
+                If Not legend.GroupLabels(searchIndex).Show = 0 And legend.GroupLabels(searchIndex).ShowGroup = True Then
                     firstShown = searchIndex
                     Exit For
                 End If
@@ -419,15 +419,15 @@ Partial Module KMPlotFileModule
                 ' GroupOrder can list ids above the current group count, and those are skipped.
                 ' Hidden groups are skipped too, and all groups are skipped when ShowGroups is not
                 ' 1.
-                If Not legend.GLab(groupId).Show = 0 And legend.GLab(groupId).ShowGroup = True And legend.ShowGroups = 1 And groupId <= numGroups Then
+                If Not legend.GroupLabels(groupId).Show = 0 And legend.GroupLabels(groupId).ShowGroup = True And legend.ShowGroups = 1 And groupId <= numGroups Then
                     lineFormat = AxisHelper.GetLineFormat(groupId, lines)
                     ' When symbols has no groups, symbol keeps its default value.
                     If symbols.NumGroups > 0 Then symbol = AxisHelper.FormatSymbol(groupId, symbols, lines)
                     Dim labelText As String
-                    If legend.GLab(groupId).CustomLabel = 0 Then
+                    If legend.GroupLabels(groupId).CustomLabel = 0 Then
                         labelText = lineFormat.Text
                     Else
-                        labelText = legend.GLab(groupId).TxT.Text
+                        labelText = legend.GroupLabels(groupId).TxT.Text
                     End If
                     isFirst = False
                     isLast = False
@@ -444,19 +444,19 @@ Partial Module KMPlotFileModule
         Dim entryIndex As Integer = 0
         entryIndex = 0
 
-        If Not legend.TLab(labelIndex).Show = 0 And Not lineType.Active = 0 Then
+        If Not legend.TextLabels(labelIndex).Show = 0 And Not lineType.Active = 0 Then
 
             Dim lineFormat, groupFormat As LineStructure
             ' ShowByGroups 0 draws one entry from the group 1 format, and 1 draws one entry per
             ' visible group. Any other value draws nothing.
-            Select Case legend.TLab(labelIndex).ShowByGroups
+            Select Case legend.TextLabels(labelIndex).ShowByGroups
                 Case 0
                     lineFormat = AxisHelper.ResolveLineFormat(1, lineType.Line, plotLines, baseLines)
 
                     'in this case we want everything black, no matter what the groups settings are.
-                    If numGroups > 1 Then lineFormat.Fill.SetColor(Drawing.Color.Black)
+                    If numGroups > 1 Then lineFormat.Fill.Reset(Drawing.Color.Black)
 
-                    Dim labelText As String = legend.TLab(labelIndex).TxT.Text
+                    Dim labelText As String = legend.TextLabels(labelIndex).TxT.Text
                     LegendLayout.DrawLegendEntry(1, graphType, labelIndex, entryIndex, labelText, True, True, legend, lineFormat, graphics)
                 Case 1
 
@@ -465,7 +465,7 @@ Partial Module KMPlotFileModule
                     ' numGroups, so isFirst and isLast mark display order.
                     For index As Integer = 1 To numGroups
                         Dim groupId As Integer = legend.GroupOrder(index)
-                        If Not legend.GLab(groupId).Show = 0 And legend.GLab(groupId).ShowGroup = True Then
+                        If Not legend.GroupLabels(groupId).Show = 0 And legend.GroupLabels(groupId).ShowGroup = True Then
                             lastShown = groupId
                         End If
                     Next
@@ -473,7 +473,7 @@ Partial Module KMPlotFileModule
                     Dim firstShown As Integer = 0
                     For index As Integer = 1 To numGroups
                         Dim groupId As Integer = legend.GroupOrder(index)
-                        If Not legend.GLab(groupId).Show = 0 And legend.GLab(groupId).ShowGroup = True Then
+                        If Not legend.GroupLabels(groupId).Show = 0 And legend.GroupLabels(groupId).ShowGroup = True Then
                             firstShown = groupId
                             Exit For
                         End If
@@ -482,33 +482,33 @@ Partial Module KMPlotFileModule
                     entryIndex = 0
                     For position As Integer = 1 To legend.NumGLab
                         Dim groupId As Integer = legend.GroupOrder(position)
-                        If Not legend.GLab(groupId).Show = 0 And legend.GLab(groupId).ShowGroup = True And groupId <= numGroups Then
+                        If Not legend.GroupLabels(groupId).Show = 0 And legend.GroupLabels(groupId).ShowGroup = True And groupId <= numGroups Then
                             groupFormat = AxisHelper.ResolveLineFormat(groupId, lineType.Line, plotLines, baseLines)
 
                             Dim groupText As String
-                            If legend.GLab(groupId).CustomLabel = 0 Then
+                            If legend.GroupLabels(groupId).CustomLabel = 0 Then
                                 groupText = baseLines.Group(groupId).Text
                             Else
-                                groupText = legend.GLab(groupId).TxT.Text
+                                groupText = legend.GroupLabels(groupId).TxT.Text
                             End If
 
                             Dim combiningText, variableText, labelText As String
                             ' With group text Group A, combining text " - " and variable text
                             ' Median, orders 0 to 3 give "Group A - Median", "Median - Group A",
                             ' "Group A" and "Median".
-                            Select Case legend.TLab(labelIndex).LabelOrder
+                            Select Case legend.TextLabels(labelIndex).LabelOrder
                                 Case Is = 0
-                                    combiningText = legend.TLab(labelIndex).CombiningText
-                                    variableText = legend.TLab(labelIndex).TxT.Text
+                                    combiningText = legend.TextLabels(labelIndex).CombiningText
+                                    variableText = legend.TextLabels(labelIndex).TxT.Text
                                     labelText = groupText + combiningText + variableText
                                 Case Is = 1
-                                    combiningText = legend.TLab(labelIndex).CombiningText
-                                    variableText = legend.TLab(labelIndex).TxT.Text
+                                    combiningText = legend.TextLabels(labelIndex).CombiningText
+                                    variableText = legend.TextLabels(labelIndex).TxT.Text
                                     labelText = variableText + combiningText + groupText
                                 Case Is = 2
                                     labelText = groupText
                                 Case Is = 3
-                                    variableText = legend.TLab(labelIndex).TxT.Text
+                                    variableText = legend.TextLabels(labelIndex).TxT.Text
                                     labelText = variableText
                             End Select
                             LegendLayout.DrawLegendEntry(1, graphType, labelIndex, entryIndex, labelText, groupId = firstShown, groupId = lastShown, legend, groupFormat, graphics)
@@ -551,12 +551,12 @@ Partial Module KMPlotFileModule
         plot.AtRiskTable.Table.EntryId = 0
         For position As Integer = 1 To plot.AtRiskTable.Table.NumGLab
             Dim groupId As Integer = plot.AtRiskTable.Table.GroupOrder(position)
-            If plot.AtRiskTable.Table.GLab(groupId).Show <> 0 And plot.AtRiskTable.Table.GLab(groupId).ShowGroup = True And plot.AtRiskTable.Table.ShowGroups = 1 Then
+            If plot.AtRiskTable.Table.GroupLabels(groupId).Show <> 0 And plot.AtRiskTable.Table.GroupLabels(groupId).ShowGroup = True And plot.AtRiskTable.Table.ShowGroups = 1 Then
                 ' The cell style is built in layers, each overriding the last: GLab(0) text,
                 ' GValues(0) style, alignment from VertSpacingType, colour from GValueColorSource,
                 ' then a group's custom font, then a group's custom layout. Moving a step changes
                 ' which setting wins.
-                textLine = CType(plot.AtRiskTable.Table.GLab(0).TxT.Clone, TextLineStructure)
+                textLine = CType(plot.AtRiskTable.Table.GroupLabels(0).TxT.Clone, TextLineStructure)
                 AxisScaling.CopyTextLineStyle(plot.AtRiskTable.GValues(0).TxT, textLine)
                 ' VertSpacingType 0 sets VertAlign(0) to 1 and 1 sets it to 0. Other values keep
                 ' the alignment already set.
@@ -571,17 +571,17 @@ Partial Module KMPlotFileModule
                 ' uses the GLab(0) colour. Other values keep the colour already set.
                 Select Case plot.AtRiskTable.GValueColorSource
                     Case 0
-                        textLine.Color = plot.AtRiskTable.Table.GLab(0).TxT.Color
+                        textLine.Color = plot.AtRiskTable.Table.GroupLabels(0).TxT.Color
                     Case 1
                         lineFormat = AxisHelper.GetLineFormat(groupId, plot.PlotLines(1).PlotLine.Line)
                         textLine.Color = AxisScaling.GetFillArgb(lineFormat.Fill)
                         textLine.Transparency = lineFormat.Transparency
                 End Select
 
-                If plot.AtRiskTable.Table.GLab(groupId).CustomFont <> 0 Then
-                    textLine.Font = plot.AtRiskTable.Table.GLab(groupId).TxT.Font
-                    textLine.Color = plot.AtRiskTable.Table.GLab(groupId).TxT.Color
-                    textLine.Transparency = plot.AtRiskTable.Table.GLab(groupId).TxT.Transparency
+                If plot.AtRiskTable.Table.GroupLabels(groupId).CustomFont <> 0 Then
+                    textLine.Font = plot.AtRiskTable.Table.GroupLabels(groupId).TxT.Font
+                    textLine.Color = plot.AtRiskTable.Table.GroupLabels(groupId).TxT.Color
+                    textLine.Transparency = plot.AtRiskTable.Table.GroupLabels(groupId).TxT.Transparency
                 End If
 
                 If plot.AtRiskTable.GValues(groupId).CustomLayout <> 0 Then
@@ -596,7 +596,7 @@ Partial Module KMPlotFileModule
                     ' Entry.Vert, plus 5% of the text height. For example, 400 + 4 + 20 + 6 + 30 =
                     ' 460, and a height of 18 adds CInt(0.9) = 1, giving 461.
                     textTop = CInt(CSng(plot.AtRiskTable.Table.Top + plot.AtRiskTable.Table.MarginInside(2) + plot.AtRiskTable.Table.THeightTitle + plot.AtRiskTable.Table.SpacingBefore + plot.AtRiskTable.Table.Entry(plot.AtRiskTable.Table.EntryId).Vert)) + CInt(textHeights(refIndex) * 0.05)
-                    PlotFormFactory.DrawText(textLine, textWidths(refIndex), textHeights(refIndex), plot.AtRiskTable.TempAxis.TickInfo.MajorPositions(refIndex).X + plot.AtRiskTable.Table.ShiftH, textTop, plot.AtRiskTable.TempAxis.WhichAxis, graphics)
+                    PlotFormFactory.DrawTextLine(textLine, textWidths(refIndex), textHeights(refIndex), plot.AtRiskTable.TempAxis.TickInfo.MajorPositions(refIndex).X + plot.AtRiskTable.Table.ShiftH, textTop, plot.AtRiskTable.TempAxis.WhichAxis, graphics)
                 Next
             End If
         Next

@@ -35,10 +35,10 @@ Partial Module LegendDrawing
             ReDim GridLine2(1)
             ReDim Box.Side(1)
 
-            Call Legend.Reset()
+            Call Legend.InitializeMargins()
             Call Labs.Reset()
-            Call PlotData.Reset()
-            Call Meta.Reset()
+            Call PlotData.AllocateArrays()
+            Call Meta.AllocateArrays()
 
             Ex.Version = 0
             Ex.Custom = 0
@@ -188,24 +188,24 @@ Partial Module LegendDrawing
             PlotData.DataWidth = 500
             PlotData.DataHeight = 500
 
-            PlotData.BackgroundFrame.Init(Enums._ObjectNumType.One,
+            PlotData.BackgroundFrame.Configure(Enums._ObjectNumType.One,
                                           Enums._LineDirection.Diagonal,
                                           4,
                                           Color.Black)
             ' The background frame is fully initialised but starts hidden, as ShowBackgroundFrame
             ' is 0 below.
             PlotData.BackgroundFrameAddEnds.SetActive(0)
-            PlotData.BackgroundFill.Init(Color.White)
-            PlotData.InteriorFill.Init(Color.White)
+            PlotData.BackgroundFill.Reset(Color.White)
+            PlotData.InteriorFill.Reset(Color.White)
             PlotData.BackgroundTransparency = 0
             PlotData.InteriorTransparency = 0
             PlotData.ShowBackgroundFill = 1
             PlotData.ShowBackgroundFrame = 0
             PlotData.ShowInteriorFill = 1
 
-            Box.Side(0).BoxFill.Init(Enums._ObjectNumType.Group,
+            Box.Side(0).BoxFill.Initialize(Enums._ObjectNumType.Group,
                                      gFormatSource, Color.Yellow, 0)
-            Box.Side(1).BoxFill.Init(Enums._ObjectNumType.Group,
+            Box.Side(1).BoxFill.Initialize(Enums._ObjectNumType.Group,
                                      gFormatSource, Color.LimeGreen, 0)
 
             Call AxisHelper.InitLineStyle(Enums._LineDirection.Diagonal,
@@ -332,15 +332,15 @@ Partial Module LegendDrawing
 
             DataLabelPosition = 4
             DataLabel.SetText(0, "")
-            DataLabel.ApplyStyle(14)
+            DataLabel.ApplyLayoutPreset(14)
 
             Labs.Title1(2).SetCaption(1,
                                       StringTable.ReadString(564964))
-            Labs.Title1(2).ApplyStyle(2)
+            Labs.Title1(2).ApplyLayoutPreset(2)
 
             Labs.Title2(2).SetCaption(1,
                                       StringTable.ReadString(230843))
-            Labs.Title2(2).ApplyStyle(2)
+            Labs.Title2(2).ApplyLayoutPreset(2)
 
             Call LabelSetup.ApplyDefaultTitles(Labs)
 
@@ -348,7 +348,7 @@ Partial Module LegendDrawing
                 Case Enums._ProcDataInputType.MeansPlot, Enums._ProcDataInputType.DiffsPlot, Enums._ProcDataInputType.DiffsPlot1
                     Labs.Title1(3).SetCaption(1,
                                               StringTable.ReadString(565694))
-                    Labs.Title1(3).ApplyStyle(2)
+                    Labs.Title1(3).ApplyLayoutPreset(2)
             End Select
 
             LegendBP.Version = 0
@@ -363,8 +363,8 @@ Partial Module LegendDrawing
                 With LegendBP.Lab(i)
                     .TxT.SetText(1, StringTable.ReadString(565701) & i.ToString)
                     .Title.SetTitle(1, StringTable.ReadString(97105))
-                    .TxT.ApplyStyle(2)
-                    .Title.ApplyStyle(2)
+                    .TxT.ApplyLayoutPreset(2)
+                    .Title.ApplyLayoutPreset(2)
                     .SymbolSize = 100
                     .Width = 100
                     .Show = 1
@@ -398,8 +398,8 @@ Partial Module LegendDrawing
             For i = 0 To Legend.NumEntryOrder
                 Legend.EntryOrder(i) = i
             Next
-            Legend.Fill.Init(Color.White)
-            Legend.Frame.Init(Enums._ObjectNumType.One,
+            Legend.Fill.Reset(Color.White)
+            Legend.Frame.Configure(Enums._ObjectNumType.One,
                               Enums._LineDirection.Diagonal,
                               1, Color.Black)
             Legend.FrameAddEnds.SetActive(0)
@@ -416,10 +416,10 @@ Partial Module LegendDrawing
                                       strLegendLabel)
             End If
 
-            Legend.Label.ApplyStyle(5)
+            Legend.Label.ApplyLayoutPreset(5)
             Legend.Label2.SetTitle(0,
                                    StringTable.ReadString(29079))
-            Legend.Label2.ApplyStyle(5)
+            Legend.Label2.ApplyLayoutPreset(5)
             Legend.ShiftH = 0
             Legend.ShiftV = 0
             Legend.Width = 200
@@ -453,9 +453,9 @@ Partial Module LegendDrawing
             Next
             ' Unlike GroupOrder, the GLab loop starts at 0, so NumSyms + 1 entries are configured.
             Legend.NumGLab = NumSyms
-            ReDim Legend.GLab(Legend.NumGLab)
+            ReDim Legend.GroupLabels(Legend.NumGLab)
             For i = 0 To Legend.NumGLab
-                Call PlotRenderer3.ConfigureLegendGroup(1, i, Legend.GLab(i))
+                Call PlotRenderer3.ConfigureLegendGroup(1, i, Legend.GroupLabels(i))
             Next
             Legend.GLabUseActualSymSize = 1
             Legend.VertSpacingType = 1
@@ -467,9 +467,9 @@ Partial Module LegendDrawing
             ' to TLab(8) otherwise, so this bound must be at least 4 or 8 for those cases. Index 0
             ' is allocated but gets no text here.
             Legend.NumTLab = CellClassifier.ChooseByFlag(NumFactors, 4, 8)
-            ReDim Legend.TLab(Legend.NumTLab)
+            ReDim Legend.TextLabels(Legend.NumTLab)
             For i = 0 To Legend.NumTLab
-                Call PlotRenderer3.ConfigureLegendGroup(2, i, Legend.TLab(i))
+                Call PlotRenderer3.ConfigureLegendGroup(2, i, Legend.TextLabels(i))
             Next
 
             ' DiffsPlot and DiffsPlot1 share one value-axis title. The multi-factor branch repeats
@@ -490,35 +490,35 @@ Partial Module LegendDrawing
                     End Select
 
                     If NumFactors = 1 Then
-                        Legend.TLab(1).TxT.Text = StringTable.ReadString(120131)
-                        Legend.TLab(2).TxT.Text = strValueAxisTitle
-                        Legend.TLab(3).TxT.Text = StringTable.ReadString(120254)
-                        Legend.TLab(4).TxT.Text = StringTable.ReadString(108516)
+                        Legend.TextLabels(1).TxT.Text = StringTable.ReadString(120131)
+                        Legend.TextLabels(2).TxT.Text = strValueAxisTitle
+                        Legend.TextLabels(3).TxT.Text = StringTable.ReadString(120254)
+                        Legend.TextLabels(4).TxT.Text = StringTable.ReadString(108516)
                     Else
-                        Legend.TLab(1).TxT.Text = StringTable.ReadString(120131)
-                        Legend.TLab(2).TxT.Text = strValueAxisTitle
-                        Legend.TLab(3).TxT.Text = StringTable.ReadString(120254)
-                        Legend.TLab(4).TxT.Text = StringTable.ReadString(120131)
-                        Legend.TLab(5).TxT.Text = strValueAxisTitle
-                        Legend.TLab(6).TxT.Text = StringTable.ReadString(120254)
-                        Legend.TLab(7).TxT.Text = StringTable.ReadString(108516)
-                        Legend.TLab(8).TxT.Text = StringTable.ReadString(108516)
+                        Legend.TextLabels(1).TxT.Text = StringTable.ReadString(120131)
+                        Legend.TextLabels(2).TxT.Text = strValueAxisTitle
+                        Legend.TextLabels(3).TxT.Text = StringTable.ReadString(120254)
+                        Legend.TextLabels(4).TxT.Text = StringTable.ReadString(120131)
+                        Legend.TextLabels(5).TxT.Text = strValueAxisTitle
+                        Legend.TextLabels(6).TxT.Text = StringTable.ReadString(120254)
+                        Legend.TextLabels(7).TxT.Text = StringTable.ReadString(108516)
+                        Legend.TextLabels(8).TxT.Text = StringTable.ReadString(108516)
                     End If
                 Case Else
                     If NumFactors = 1 Then
-                        Legend.TLab(1).TxT.Text = StringTable.ReadString(565718)
-                        Legend.TLab(2).TxT.Text = StringTable.ReadString(108694)
-                        Legend.TLab(3).TxT.Text = StringTable.ReadString(565741)
-                        Legend.TLab(4).TxT.Text = StringTable.ReadString(108516)
+                        Legend.TextLabels(1).TxT.Text = StringTable.ReadString(565718)
+                        Legend.TextLabels(2).TxT.Text = StringTable.ReadString(108694)
+                        Legend.TextLabels(3).TxT.Text = StringTable.ReadString(565741)
+                        Legend.TextLabels(4).TxT.Text = StringTable.ReadString(108516)
                     Else
-                        Legend.TLab(1).TxT.Text = StringTable.ReadString(565718)
-                        Legend.TLab(2).TxT.Text = StringTable.ReadString(108694)
-                        Legend.TLab(3).TxT.Text = StringTable.ReadString(565741)
-                        Legend.TLab(4).TxT.Text = StringTable.ReadString(565718)
-                        Legend.TLab(5).TxT.Text = StringTable.ReadString(108694)
-                        Legend.TLab(6).TxT.Text = StringTable.ReadString(565741)
-                        Legend.TLab(7).TxT.Text = StringTable.ReadString(108516)
-                        Legend.TLab(8).TxT.Text = StringTable.ReadString(108516)
+                        Legend.TextLabels(1).TxT.Text = StringTable.ReadString(565718)
+                        Legend.TextLabels(2).TxT.Text = StringTable.ReadString(108694)
+                        Legend.TextLabels(3).TxT.Text = StringTable.ReadString(565741)
+                        Legend.TextLabels(4).TxT.Text = StringTable.ReadString(565718)
+                        Legend.TextLabels(5).TxT.Text = StringTable.ReadString(108694)
+                        Legend.TextLabels(6).TxT.Text = StringTable.ReadString(565741)
+                        Legend.TextLabels(7).TxT.Text = StringTable.ReadString(108516)
+                        Legend.TextLabels(8).TxT.Text = StringTable.ReadString(108516)
                     End If
             End Select
 
@@ -526,18 +526,18 @@ Partial Module LegendDrawing
             Legend.VLabColorSource = 0
             Legend.VLabWidthSource = 0
             Legend.NumVLab = 1
-            ReDim Legend.VLab(Legend.NumVLab)
+            ReDim Legend.ValueLabels2(Legend.NumVLab)
             For i = 0 To Legend.NumVLab
-                Call PlotRenderer3.ConfigureLegendGroup(3, i, Legend.VLab(i))
+                Call PlotRenderer3.ConfigureLegendGroup(3, i, Legend.ValueLabels2(i))
             Next
 
             Legend.SLabColorSource = 0
             Legend.SLabUseActualSymSize = 1
             Legend.SLabDisplayAsSquares = 0
             Legend.NumSLab = 1
-            ReDim Legend.SLab(Legend.NumSLab)
+            ReDim Legend.SymbolLabels(Legend.NumSLab)
             For i = 0 To Legend.NumSLab
-                Call PlotRenderer3.ConfigureLegendGroup(4, i, Legend.SLab(i))
+                Call PlotRenderer3.ConfigureLegendGroup(4, i, Legend.SymbolLabels(i))
             Next
 
             NumLines = 1
@@ -555,13 +555,13 @@ Partial Module LegendDrawing
                 If inputType = Enums._ProcDataInputType.DiffsPlot Or inputType = Enums._ProcDataInputType.DiffsPlot1 Then
                     .Active = 1
                     .Txt = StringTable.ReadString(5922)
-                    .Line.Init(Enums._ObjectNumType.One,
+                    .Line.Configure(Enums._ObjectNumType.One,
                                Enums._ObjectFormatSource.SingleBase,
                                0, 0, 0, 17, 1, Color.Red)
                 Else
                     .Active = 0
                     .Txt = ""
-                    .Line.Init(Enums._ObjectNumType.One,
+                    .Line.Configure(Enums._ObjectNumType.One,
                                Enums._LineDirection.Horizontal,
                                1, Color.DarkBlue)
                 End If
@@ -571,7 +571,7 @@ Partial Module LegendDrawing
             With GridLine2(1)
                 .Active = 0
                 .Txt = ""
-                .Line.Init(Enums._ObjectNumType.One,
+                .Line.Configure(Enums._ObjectNumType.One,
                            Enums._LineDirection.Horizontal,
                            1, Color.DarkBlue)
                 .LineAddEnds.SetActive(1)
@@ -580,7 +580,7 @@ Partial Module LegendDrawing
             With GridLine1(0)
                 .Active = 0
                 .Txt = ""
-                .Line.Init(Enums._ObjectNumType.One,
+                .Line.Configure(Enums._ObjectNumType.One,
                            Enums._LineDirection.Vertical,
                            1, Color.DarkRed)
                 .LineAddEnds.SetActive(1)
@@ -589,7 +589,7 @@ Partial Module LegendDrawing
             With GridLine2(0)
                 .Active = 0
                 .Txt = ""
-                .Line.Init(Enums._ObjectNumType.One,
+                .Line.Configure(Enums._ObjectNumType.One,
                            Enums._LineDirection.Vertical,
                            1, Color.DarkRed)
                 .LineAddEnds.SetActive(1)
@@ -610,12 +610,12 @@ Partial Module LegendDrawing
             With Axis(0)
                 .Active = 1
                 .CrossesAxis = ""
-                .TickMajor.Init(1, 1, 6, 0, Color.Black)
-                .TickMinor.Init(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(1, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 1
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Init(Enums._ObjectNumType.One,
+                .Line.Configure(Enums._ObjectNumType.One,
                            Enums._LineDirection.Vertical,
                            1,
                            Color.Black)
@@ -625,12 +625,12 @@ Partial Module LegendDrawing
             With Axis(1)
                 .Active = 0
                 .CrossesAxis = ""
-                .TickMajor.Init(0, 1, 6, 0, Color.Black)
-                .TickMinor.Init(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(0, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 1
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Init(Enums._ObjectNumType.One,
+                .Line.Configure(Enums._ObjectNumType.One,
                            Enums._LineDirection.Vertical,
                            1, Color.Black)
                 .LineAddEnds.SetActive(1)
@@ -639,12 +639,12 @@ Partial Module LegendDrawing
             With Axis(2)
                 .Active = 0
                 .CrossesAxis = ""
-                .TickMajor.Init(0, 1, 6, 0, Color.Black)
-                .TickMinor.Init(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(0, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 0
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Init(Enums._ObjectNumType.One,
+                .Line.Configure(Enums._ObjectNumType.One,
                            Enums._LineDirection.Vertical,
                            1, Color.Black)
                 .LineAddEnds.SetActive(1)
@@ -653,12 +653,12 @@ Partial Module LegendDrawing
             With Axis(3)
                 .Active = 1
                 .CrossesAxis = ""
-                .TickMajor.Init(1, 1, 6, 0, Color.Black)
-                .TickMinor.Init(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(1, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 0
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Init(Enums._ObjectNumType.One,
+                .Line.Configure(Enums._ObjectNumType.One,
                            Enums._LineDirection.Vertical,
                            1, Color.Black)
                 .LineAddEnds.SetActive(1)
@@ -682,19 +682,19 @@ Partial Module LegendDrawing
             End If
 
             Axis(0).Label.SetCaption(1, strXLabel)
-            Axis(0).Label.ApplyStyle(8)
-            Axis(0).Label.ApplyStyle(6)
+            Axis(0).Label.ApplyLayoutPreset(8)
+            Axis(0).Label.ApplyLayoutPreset(6)
             Axis(1).Label.SetCaption(0, strXLabel)
-            Axis(1).Label.ApplyStyle(8)
-            Axis(1).Label.ApplyStyle(7)
+            Axis(1).Label.ApplyLayoutPreset(8)
+            Axis(1).Label.ApplyLayoutPreset(7)
 
             Axis(2).Label.SetCaption(0, StringTable.ReadString(564971))
-            Axis(2).Label.ApplyStyle(7)
-            Axis(2).Label.ApplyStyle(8)
+            Axis(2).Label.ApplyLayoutPreset(7)
+            Axis(2).Label.ApplyLayoutPreset(8)
 
             Axis(3).Label.SetCaption(1, StringTable.ReadString(564971))
-            Axis(3).Label.ApplyStyle(6)
-            Axis(3).Label.ApplyStyle(8)
+            Axis(3).Label.ApplyLayoutPreset(6)
+            Axis(3).Label.ApplyLayoutPreset(8)
 
             With Axis(0).Ref
                 .Active = 1
@@ -719,9 +719,9 @@ Partial Module LegendDrawing
                 .MinLineStr = ""
                 .MinRefPtStr = ""
                 .Label.SetLabel(1, "")
-                .Label.ApplyStyle(3)
-                .Label.ApplyStyle(4)
-                .Format.Init(0)
+                .Label.ApplyLayoutPreset(3)
+                .Label.ApplyLayoutPreset(4)
+                .Format.SetDefaults(0)
                 .Characters = 8
                 .NumRefs = 0
                 ' NumRefs = 0 still allocates one slot at index 0, so it is set to a zero value
@@ -762,9 +762,9 @@ Partial Module LegendDrawing
                 .MinLineStr = ""
                 .MinRefPtStr = ""
                 .Label.SetLabel(1, "")
-                .Label.ApplyStyle(4)
-                .Label.ApplyStyle(3)
-                .Format.Init(0)
+                .Label.ApplyLayoutPreset(4)
+                .Label.ApplyLayoutPreset(3)
+                .Format.SetDefaults(0)
                 .Characters = 8
                 .NumRefs = 0
                 ReDim .RefValue(.NumRefs)
@@ -783,21 +783,21 @@ Partial Module LegendDrawing
                 .Label.HortAlign(1) = 1
             End With
 
-            Call Grid25.Init(2)
-            Call Grid50.Init(2)
-            Call Grid75.Init(2)
+            Call Grid25.ApplyPreset(2)
+            Call Grid50.ApplyPreset(2)
+            Call Grid75.ApplyPreset(2)
 
-            Axis(0).GridMajor.Init(0)
-            Axis(0).GridMinor.Init(0)
+            Axis(0).GridMajor.ApplyPreset(0)
+            Axis(0).GridMinor.ApplyPreset(0)
 
-            Axis(1).GridMajor.Init(0)
-            Axis(1).GridMinor.Init(0)
+            Axis(1).GridMajor.ApplyPreset(0)
+            Axis(1).GridMinor.ApplyPreset(0)
 
 
-            Axis(2).GridMajor.Init(1)
-            Axis(2).GridMinor.Init(1)
-            Axis(3).GridMajor.Init(1)
-            Axis(3).GridMinor.Init(1)
+            Axis(2).GridMajor.ApplyPreset(1)
+            Axis(2).GridMinor.ApplyPreset(1)
+            Axis(3).GridMajor.ApplyPreset(1)
+            Axis(3).GridMinor.ApplyPreset(1)
 
 
             ' Layout is applied last, after every axis, grid and label setting above has its

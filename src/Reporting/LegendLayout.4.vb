@@ -44,7 +44,7 @@ Partial Module LegendLayout
 			' the setup marks as shown are drawn; the rest are skipped.
 			If (Lo <= NumPerWrite) And (NGRP_GS.ShowItem(Lo) = 1) Then
 				Site = 0
-				With Legend.TLab(Lo)
+				With Legend.TextLabels(Lo)
 					TrueSiteNum = 0
 					' TrueSiteNum is 1 only when this label's line is active; AddEntry receives
 					' it.
@@ -62,8 +62,8 @@ Partial Module LegendLayout
 								NewLine = AxisHelper.ResolveLineFormat(1, LineState(Lo).Line, SymbolGroups)
 								' With more than one group the single entry cannot stand for one
 								' group's color, so its fill is set to black.
-								If cpl > 1 Then NewLine.Fill.SetColor(Color.Black)
-								LegendAddPrint = Legend.TLab(Lo).TxT.Text
+								If cpl > 1 Then NewLine.Fill.Reset(Color.Black)
+								LegendAddPrint = Legend.TextLabels(Lo).TxT.Text
 
 								DrawLegendEntry(1, rn, Lo, Site, _
 								LegendAddPrint, True, True, Legend, NewLine, g)
@@ -82,19 +82,19 @@ Partial Module LegendLayout
 									' LabelOrder 0 puts the prefix before the text, 1 the text
 									' before the prefix, 2 shows the prefix only and 3 the text
 									' only.
-									Select Case Legend.TLab(Lo).LabelOrder
+									Select Case Legend.TextLabels(Lo).LabelOrder
 										Case 0
 											OutString = ""
-											OutString1 = Legend.TLab(Lo).TxT.Text
+											OutString1 = Legend.TextLabels(Lo).TxT.Text
 											LegendAdd = LegendPrefix & OutString & OutString1
 										Case 1
 											OutString = ""
-											OutString1 = Legend.TLab(Lo).TxT.Text
+											OutString1 = Legend.TextLabels(Lo).TxT.Text
 											LegendAdd = OutString1 & OutString & LegendPrefix
 										Case 2
 											LegendAdd = LegendPrefix
 										Case 3
-											OutString1 = Legend.TLab(Lo).TxT.Text
+											OutString1 = Legend.TextLabels(Lo).TxT.Text
 
 											LegendAdd = OutString1
 

@@ -92,7 +92,7 @@ Namespace Reporting
          ' The column index restarts for each label before any sections are added.
          For labelIndex = 1 To plot.Legend.NumTLab
             columnIndex = 0
-            With plot.Legend.TLab(labelIndex)
+            With plot.Legend.TextLabels(labelIndex)
                ' And is not short-circuiting, so lineTypes(labelIndex) is evaluated even for
                ' hidden labels. The index limit therefore applies to every label up to NumTLab.
                If (.Show <> 0) And (lineTypes(labelIndex).Active <> 0) Then
@@ -114,13 +114,13 @@ Namespace Reporting
                         If pass = 1 Then
                            ' Column sections are registered only in pass 1. Passes 2 and 3 rely on
                            ' the layout built from them.
-                           LegendLayout.AddLegendSection(columnIndex, plot.Legend.TLab(labelIndex).NewColumn, plot.Legend)
+                           LegendLayout.AddLegendSection(columnIndex, plot.Legend.TextLabels(labelIndex).NewColumn, plot.Legend)
                         End If
 
                         'text symbol
                         Select Case plot.Legend.TLabColorSource
                            Case 0
-                              entryText.Color = plot.Legend.TLab(1).TxT.Color
+                              entryText.Color = plot.Legend.TextLabels(1).TxT.Color
                            Case 1
                               lineFormat = AxisHelper.GetLineFormat(1, lineEntry.Line, plot.Box.Side(0).BoxFill)
                               entryText.Color = AxisScaling.GetFillArgb(lineFormat.Fill)
@@ -130,10 +130,10 @@ Namespace Reporting
                         ' comes either from that template or from the line's fill (TLabColorSource
                         ' 1). Otherwise the label's own TxT is used, including its own colour.
                         If .CustomFont = 0 Then
-                           entryText = CType(plot.Legend.TLab(1).TxT.Clone, LegendStructures.TextLineStructure)
+                           entryText = CType(plot.Legend.TextLabels(1).TxT.Clone, LegendStructures.TextLineStructure)
                            Select Case plot.Legend.TLabColorSource
                               Case 0
-                                 entryText.Color = plot.Legend.TLab(1).TxT.Color
+                                 entryText.Color = plot.Legend.TextLabels(1).TxT.Color
                               Case 1
                                  lineFormat = AxisHelper.GetLineFormat(1, lineEntry.Line, plot.Box.Side(0).BoxFill)
                                  entryText.Color = AxisScaling.GetFillArgb(lineFormat.Fill)
@@ -145,7 +145,7 @@ Namespace Reporting
                         ' The style is copied after the clone and before the overrides below. The
                         ' order matters because the clone replaces the whole structure.
                         If .CustomLayout = 0 Then
-                           AxisScaling.CopyTextLineStyle(plot.Legend.TLab(1).TxT, entryText)
+                           AxisScaling.CopyTextLineStyle(plot.Legend.TextLabels(1).TxT, entryText)
                         Else
                            AxisScaling.CopyTextLineStyle(.TxT, entryText)
                         End If
@@ -154,7 +154,7 @@ Namespace Reporting
                         entryText.VertAlign(entryText.LayType) = 0
                         ' The text must be set last, because the clone above can come from TLab(1)
                         ' and would otherwise show that label's text.
-                        entryText.Text = plot.Legend.TLab(labelIndex).TxT.Text
+                        entryText.Text = plot.Legend.TextLabels(labelIndex).TxT.Text
                         ' EntryId is incremented before use, so this entry's slot is the new
                         ' EntryId. The Entry array is grown below before the first access by that
                         ' index in this branch.
@@ -181,20 +181,20 @@ Namespace Reporting
                               textHeight = .THeight
                               ' Without a custom length, the line length falls back to the value
                               ' in TLab(0).
-                              If plot.Legend.TLab(labelIndex).CustomLength = 0 Then
-                                 .LineLength = plot.Legend.TLab(0).Length
+                              If plot.Legend.TextLabels(labelIndex).CustomLength = 0 Then
+                                 .LineLength = plot.Legend.TextLabels(0).Length
                               Else
-                                 .LineLength = plot.Legend.TLab(labelIndex).Length
+                                 .LineLength = plot.Legend.TextLabels(labelIndex).Length
                               End If
                               ' Width precedence, where the last assignment wins: the line style
                               ' width, then TLab(0).Width if TLabWidthSource is 1, then the
                               ' label's own Width if CustomWidth is 1.
                               .LineWidth = lineEntry.Line.Group(0).Style.Width
                               If plot.Legend.TLabWidthSource = 1 Then
-                                 .LineWidth = plot.Legend.TLab(0).Width
+                                 .LineWidth = plot.Legend.TextLabels(0).Width
                               End If
-                              If plot.Legend.TLab(labelIndex).CustomWidth = 1 Then
-                                 .LineWidth = plot.Legend.TLab(labelIndex).Width
+                              If plot.Legend.TextLabels(labelIndex).CustomWidth = 1 Then
+                                 .LineWidth = plot.Legend.TextLabels(labelIndex).Width
                               End If
                               ' Grp 0 draws the segment with the Group(0) style rather than a
                               ' per-group style.
@@ -247,8 +247,8 @@ Namespace Reporting
 
                         Select Case pass
                            Case 1
-                              If (plot.Legend.TLab(labelIndex).ShowVertSpace <> 0) Then
-                                 plot.Legend.Entry(plot.Legend.EntryId).VerticalSpace = plot.Legend.TLab(labelIndex).VerticalSpace
+                              If (plot.Legend.TextLabels(labelIndex).ShowVertSpace <> 0) Then
+                                 plot.Legend.Entry(plot.Legend.EntryId).VerticalSpace = plot.Legend.TextLabels(labelIndex).VerticalSpace
                               End If
                            Case 2
                               symbolWidth = .LineLength
@@ -261,8 +261,8 @@ Namespace Reporting
                                  .TitleWidth = titleWidth
                                  .WidthText = textWidth
                                  .WidthSymbol = symbolWidth
-                                 If (plot.Legend.TLab(labelIndex).ShowVertSpace <> 0) Then
-                                    .VerticalSpace = plot.Legend.TLab(labelIndex).VerticalSpace
+                                 If (plot.Legend.TextLabels(labelIndex).ShowVertSpace <> 0) Then
+                                    .VerticalSpace = plot.Legend.TextLabels(labelIndex).VerticalSpace
                                  End If
                               End With
 
@@ -286,14 +286,14 @@ Namespace Reporting
                                                plot.Legend.Entry(plot.Legend.EntryId).Vert)
 
                               'do we have title ?
-                              If plot.Legend.TLab(labelIndex).CustomTitle = 1 Then
+                              If plot.Legend.TextLabels(labelIndex).CustomTitle = 1 Then
                                  titleBoxWidth = plot.Legend.Entry(plot.Legend.EntryId).WidthEntry
                                  'use the combined width for the title
                                  'x
                                  titleLeft = CSng(plot.Legend.Left + plot.Legend.MarginInside(0)) + plot.Legend.Entry(plot.Legend.EntryId).HortSymbol
                                  ' The title box uses the full WidthEntry so that the title can
                                  ' span both the symbol and the text columns.
-                                 PlotFormFactory.DrawText(titleText, titleBoxWidth, titleHeight, CInt(titleLeft), entryTop, 1, g)
+                                 PlotFormFactory.DrawTextLine(titleText, titleBoxWidth, titleHeight, CInt(titleLeft), entryTop, 1, g)
                                  ' Only Orientation 0 pushes the entry below its own title.
                                  ' Orientation 1 instead adds the same MaxTitleHeight to every
                                  ' entry, whether or not the entry has a title.
@@ -341,7 +341,7 @@ Namespace Reporting
 
                               ' The text box is given the entry's box height, not the measured
                               ' text height.
-                              PlotFormFactory.DrawText(entryText, textWidth, boxHeight, CInt(textLeft), textTop, 1, g)
+                              PlotFormFactory.DrawTextLine(entryText, textWidth, boxHeight, CInt(textLeft), textTop, 1, g)
 
                         End Select
 
@@ -364,9 +364,9 @@ Namespace Reporting
                         plot.Legend.VertPosition += plot.Legend.SpacingBefore + plot.Legend.SpacingAfter 'add skip of the complete entry
                         'add vertical space between lines if necessary
                         '-------------------------------------
-                        If (plot.Legend.Orientation = 0) AndAlso (plot.Legend.TLab(labelIndex).ShowVertSpace <> 0) Then
+                        If (plot.Legend.Orientation = 0) AndAlso (plot.Legend.TextLabels(labelIndex).ShowVertSpace <> 0) Then
                            ' Extra vertical space is added only in vertical orientation.
-                           plot.Legend.VertPosition += plot.Legend.TLab(labelIndex).VerticalSpace
+                           plot.Legend.VertPosition += plot.Legend.TextLabels(labelIndex).VerticalSpace
                         End If
                         'adjust legend max box height within the entry for column splitting
                         '--------------------------------------
@@ -398,13 +398,13 @@ Namespace Reporting
                         ' GLab is used from index 1 to NumGroups. GLab(0) supplies the shared
                         ' symbol size.
                         For groupIndex = 1 To plot.PD.NumGroups
-                           If plot.Legend.GLab(groupIndex).Show <> 0 Then
+                           If plot.Legend.GroupLabels(groupIndex).Show <> 0 Then
                               lastGroup = groupIndex
                            End If
                         Next
                         firstGroup = 0
                         For groupIndex = 1 To plot.PD.NumGroups
-                           If plot.Legend.GLab(groupIndex).Show <> 0 Then
+                           If plot.Legend.GroupLabels(groupIndex).Show <> 0 Then
                               firstGroup = groupIndex
                               Exit For
                            End If
@@ -412,26 +412,26 @@ Namespace Reporting
 
                         ' ShowSymbols 0 gives a line entry per group, and 1 adds the group's
                         ' symbol. Other values add no entries.
-                        Select Case plot.Legend.TLab(labelIndex).ShowSymbols
+                        Select Case plot.Legend.TextLabels(labelIndex).ShowSymbols
                            Case 0
                               'first entry for tlab without symbols for each glab
                               '-----------------------------------
                               columnIndex = 0
                               For groupIndex = 1 To plot.PD.NumGroups
-                                 If plot.Legend.GLab(groupIndex).Show <> 0 Then
+                                 If plot.Legend.GroupLabels(groupIndex).Show <> 0 Then
                                     'switch to next column if wanted
                                     If pass = 1 Then
-                                       LegendLayout.AddLegendSection(columnIndex, plot.Legend.TLab(labelIndex).NewColumn, plot.Legend)
+                                       LegendLayout.AddLegendSection(columnIndex, plot.Legend.TextLabels(labelIndex).NewColumn, plot.Legend)
                                     End If
                                     ' Grp selects which group's line style applies to this entry.
                                     lineEntry.Line.Grp = groupIndex
 
                                     'text symbol
                                     If .CustomFont = 0 Then
-                                       entryText = CType(plot.Legend.TLab(1).TxT.Clone, LegendStructures.TextLineStructure)
+                                       entryText = CType(plot.Legend.TextLabels(1).TxT.Clone, LegendStructures.TextLineStructure)
                                        Select Case plot.Legend.TLabColorSource
                                           Case 0
-                                             entryText.Color = plot.Legend.TLab(1).TxT.Color
+                                             entryText.Color = plot.Legend.TextLabels(1).TxT.Color
                                           Case 1
                                              entryText.Color = AxisScaling.GetFillArgb(lineFormat.Fill)
                                              entryText.Transparency = lineFormat.Transparency
@@ -441,7 +441,7 @@ Namespace Reporting
                                     End If
 
                                     If .CustomLayout = 0 Then
-                                       AxisScaling.CopyTextLineStyle(plot.Legend.TLab(1).TxT, entryText)
+                                       AxisScaling.CopyTextLineStyle(plot.Legend.TextLabels(1).TxT, entryText)
                                     Else
                                        AxisScaling.CopyTextLineStyle(.TxT, entryText)
                                     End If
@@ -450,22 +450,22 @@ Namespace Reporting
                                     ' "Median" give "A - Median" for order 0 and "Median - A" for
                                     ' order 1. Any other order keeps the text from the cloned
                                     ' template.
-                                    Select Case plot.Legend.TLab(labelIndex).LabelOrder
+                                    Select Case plot.Legend.TextLabels(labelIndex).LabelOrder
                                        Case 0 'group order first
-                                          groupText = plot.Legend.GLab(groupIndex).TxT.Text
-                                          joinText = plot.Legend.TLab(labelIndex).CombiningText
-                                          labelText = plot.Legend.TLab(labelIndex).TxT.Text
+                                          groupText = plot.Legend.GroupLabels(groupIndex).TxT.Text
+                                          joinText = plot.Legend.TextLabels(labelIndex).CombiningText
+                                          labelText = plot.Legend.TextLabels(labelIndex).TxT.Text
                                           entryText.Text = groupText & joinText & labelText
                                        Case 1 'group order last
-                                          groupText = plot.Legend.GLab(groupIndex).TxT.Text
-                                          joinText = plot.Legend.TLab(labelIndex).CombiningText
-                                          labelText = plot.Legend.TLab(labelIndex).TxT.Text
+                                          groupText = plot.Legend.GroupLabels(groupIndex).TxT.Text
+                                          joinText = plot.Legend.TextLabels(labelIndex).CombiningText
+                                          labelText = plot.Legend.TextLabels(labelIndex).TxT.Text
                                           entryText.Text = labelText & joinText & groupText
                                        Case 2
-                                          groupText = plot.Legend.GLab(groupIndex).TxT.Text
+                                          groupText = plot.Legend.GroupLabels(groupIndex).TxT.Text
                                           entryText.Text = groupText
                                        Case 3
-                                          labelText = plot.Legend.TLab(labelIndex).TxT.Text
+                                          labelText = plot.Legend.TextLabels(labelIndex).TxT.Text
                                           entryText.Text = labelText
                                     End Select
                                     plot.Legend.EntryId += 1
@@ -495,17 +495,17 @@ Namespace Reporting
                                           End If
                                           textWidth = .TWidth
                                           textHeight = .THeight
-                                          If plot.Legend.TLab(labelIndex).CustomLength = 0 Then
-                                             .LineLength = plot.Legend.TLab(1).Length
+                                          If plot.Legend.TextLabels(labelIndex).CustomLength = 0 Then
+                                             .LineLength = plot.Legend.TextLabels(1).Length
                                           Else
-                                             .LineLength = plot.Legend.TLab(labelIndex).Length
+                                             .LineLength = plot.Legend.TextLabels(labelIndex).Length
                                           End If
                                           .LineWidth = lineEntry.Line.Group(0).Style.Width
                                           If plot.Legend.TLabWidthSource = 1 Then
-                                             .LineWidth = plot.Legend.TLab(1).Width
+                                             .LineWidth = plot.Legend.TextLabels(1).Width
                                           End If
-                                          If plot.Legend.TLab(labelIndex).CustomWidth = 1 Then
-                                             .LineWidth = plot.Legend.TLab(labelIndex).Width
+                                          If plot.Legend.TextLabels(labelIndex).CustomWidth = 1 Then
+                                             .LineWidth = plot.Legend.TextLabels(labelIndex).Width
                                           End If
                                        Case 2
                                           textWidth = .TWidth
@@ -549,13 +549,13 @@ Namespace Reporting
 
                                     Select Case pass
                                        Case 1
-                                          If (plot.Legend.TLab(labelIndex).ShowVertSpace <> 0) Then
+                                          If (plot.Legend.TextLabels(labelIndex).ShowVertSpace <> 0) Then
                                              'vertspace only once
                                              If groupIndex = lastGroup Then
                                                 ' The gap belongs after the whole block of group
                                                 ' entries for this label, so it is stored only on
                                                 ' the last shown group.
-                                                plot.Legend.Entry(plot.Legend.EntryId).VerticalSpace = plot.Legend.TLab(labelIndex).VerticalSpace
+                                                plot.Legend.Entry(plot.Legend.EntryId).VerticalSpace = plot.Legend.TextLabels(labelIndex).VerticalSpace
                                              End If
                                           End If
 
@@ -567,10 +567,10 @@ Namespace Reporting
                                              .TitleWidth = titleWidth
                                              .WidthText = textWidth
                                              .WidthSymbol = symbolWidth
-                                             If (plot.Legend.TLab(labelIndex).ShowVertSpace <> 0) Then
+                                             If (plot.Legend.TextLabels(labelIndex).ShowVertSpace <> 0) Then
                                                 'vertspace only once
                                                 If groupIndex = lastGroup Then
-                                                   .VerticalSpace = plot.Legend.TLab(labelIndex).VerticalSpace
+                                                   .VerticalSpace = plot.Legend.TextLabels(labelIndex).VerticalSpace
                                                 End If
                                              End If
                                           End With
@@ -593,12 +593,12 @@ Namespace Reporting
                                                            plot.Legend.Entry(plot.Legend.EntryId).Vert)
 
                                           'do we have title ?
-                                          If (plot.Legend.TLab(labelIndex).CustomTitle = 1) AndAlso (groupIndex = firstGroup) Then
+                                          If (plot.Legend.TextLabels(labelIndex).CustomTitle = 1) AndAlso (groupIndex = firstGroup) Then
                                              titleBoxWidth = plot.Legend.Entry(plot.Legend.EntryId).WidthEntry
                                              'use the combined width for the title
                                              'x
                                              titleLeft = CSng(plot.Legend.Left + plot.Legend.MarginInside(0)) + plot.Legend.Entry(plot.Legend.EntryId).HortSymbol
-                                             PlotFormFactory.DrawText(titleText, titleBoxWidth, titleHeight, CInt(titleLeft), entryTop, 1, g)
+                                             PlotFormFactory.DrawTextLine(titleText, titleBoxWidth, titleHeight, CInt(titleLeft), entryTop, 1, g)
                                              If plot.Legend.Orientation = 0 Then
                                                 entryTop = CInt(entryTop + titleHeight)
                                              End If
@@ -628,7 +628,7 @@ Namespace Reporting
                                           textTop = CInt(entryTop + System.Math.Abs(symbolHeight - textHeight) / 2)
 
                                           ' The text box height is this group entry's box height.
-                                          PlotFormFactory.DrawText(entryText, textWidth, groupBoxHeight, CInt(textLeft), textTop, 1, g)
+                                          PlotFormFactory.DrawTextLine(entryText, textWidth, groupBoxHeight, CInt(textLeft), textTop, 1, g)
 
                                     End Select
 
@@ -648,9 +648,9 @@ Namespace Reporting
                                     'add also skipping margin inside and before space
                                     plot.Legend.VertPosition = plot.Legend.VertPosition + (plot.Legend.SpacingBefore + plot.Legend.SpacingAfter) 'add skip of the complete entry
                                     If (plot.Legend.Orientation = 0) AndAlso _
-                                       ((plot.Legend.TLab(labelIndex).ShowVertSpace <> 0) And (groupIndex = lastGroup)) Then
+                                       ((plot.Legend.TextLabels(labelIndex).ShowVertSpace <> 0) And (groupIndex = lastGroup)) Then
                                        'add vertical space between lines if necessary only once per label line
-                                       plot.Legend.VertPosition += plot.Legend.TLab(labelIndex).VerticalSpace
+                                       plot.Legend.VertPosition += plot.Legend.TextLabels(labelIndex).VerticalSpace
                                     End If
 
                                     'adjust legend max box height within the entry for column splitting
@@ -679,10 +679,10 @@ Namespace Reporting
                               '-------------------------------------------
                               columnIndex = 0
                               For groupIndex = 1 To plot.PD.NumGroups
-                                 If plot.Legend.GLab(groupIndex).Show <> 0 Then
+                                 If plot.Legend.GroupLabels(groupIndex).Show <> 0 Then
                                     'switch to next column if wanted
                                     If pass = 1 Then
-                                       LegendLayout.AddLegendSection(columnIndex, plot.Legend.TLab(labelIndex).NewColumn, plot.Legend)
+                                       LegendLayout.AddLegendSection(columnIndex, plot.Legend.TextLabels(labelIndex).NewColumn, plot.Legend)
                                     End If
                                     lineEntry.Line.Grp = groupIndex
 
@@ -692,10 +692,10 @@ Namespace Reporting
                                     'set text font for actual labelline
                                     If .CustomFont = 0 Then
                                        ' In this branch, TLab(0) is the font and layout template.
-                                       entryText = CType(plot.Legend.TLab(0).TxT.Clone, LegendStructures.TextLineStructure)
+                                       entryText = CType(plot.Legend.TextLabels(0).TxT.Clone, LegendStructures.TextLineStructure)
                                        Select Case plot.Legend.TLabColorSource
                                           Case 0
-                                             entryText.Color = plot.Legend.TLab(0).TxT.Color
+                                             entryText.Color = plot.Legend.TextLabels(0).TxT.Color
                                           Case 1
                                              lineFormat = AxisHelper.ResolveLineFormat(groupIndex, lineEntry.Line, plot.Box.Side(0).OutlierMildSymbols)
                                              entryText.Color = AxisScaling.GetFillArgb(lineFormat.Fill)
@@ -706,27 +706,27 @@ Namespace Reporting
                                     End If
 
                                     If .CustomLayout = 0 Then
-                                       AxisScaling.CopyTextLineStyle(plot.Legend.TLab(0).TxT, entryText)
+                                       AxisScaling.CopyTextLineStyle(plot.Legend.TextLabels(0).TxT, entryText)
                                     Else
                                        AxisScaling.CopyTextLineStyle(.TxT, entryText)
                                     End If
                                     entryText.VertAlign(entryText.LayType) = 0
-                                    Select Case plot.Legend.TLab(labelIndex).LabelOrder
+                                    Select Case plot.Legend.TextLabels(labelIndex).LabelOrder
                                        Case 0
-                                          groupText = plot.Legend.GLab(groupIndex).TxT.Text
-                                          joinText = plot.Legend.TLab(labelIndex).CombiningText
-                                          labelText = plot.Legend.TLab(labelIndex).TxT.Text
+                                          groupText = plot.Legend.GroupLabels(groupIndex).TxT.Text
+                                          joinText = plot.Legend.TextLabels(labelIndex).CombiningText
+                                          labelText = plot.Legend.TextLabels(labelIndex).TxT.Text
                                           entryText.Text = groupText & joinText & labelText
                                        Case 1
-                                          groupText = plot.Legend.GLab(groupIndex).TxT.Text
-                                          joinText = plot.Legend.TLab(labelIndex).CombiningText
-                                          labelText = plot.Legend.TLab(labelIndex).TxT.Text
+                                          groupText = plot.Legend.GroupLabels(groupIndex).TxT.Text
+                                          joinText = plot.Legend.TextLabels(labelIndex).CombiningText
+                                          labelText = plot.Legend.TextLabels(labelIndex).TxT.Text
                                           entryText.Text = labelText & joinText & groupText
                                        Case 2
-                                          groupText = plot.Legend.GLab(groupIndex).TxT.Text
+                                          groupText = plot.Legend.GroupLabels(groupIndex).TxT.Text
                                           entryText.Text = groupText
                                        Case 3
-                                          labelText = plot.Legend.TLab(labelIndex).TxT.Text
+                                          labelText = plot.Legend.TextLabels(labelIndex).TxT.Text
                                           entryText.Text = labelText
                                     End Select
 
@@ -755,25 +755,25 @@ Namespace Reporting
                                           End If
                                           textWidth = .TWidth
                                           textHeight = .THeight
-                                          If plot.Legend.TLab(labelIndex).CustomLength = 0 Then
-                                             .LineLength = plot.Legend.TLab(0).Length
+                                          If plot.Legend.TextLabels(labelIndex).CustomLength = 0 Then
+                                             .LineLength = plot.Legend.TextLabels(0).Length
                                           Else
-                                             .LineLength = plot.Legend.TLab(labelIndex).Length
+                                             .LineLength = plot.Legend.TextLabels(labelIndex).Length
                                           End If
                                           .LineWidth = lineEntry.Line.Group(0).Style.Width
                                           If plot.Legend.TLabWidthSource = 1 Then
-                                             .LineWidth = plot.Legend.TLab(0).Width
+                                             .LineWidth = plot.Legend.TextLabels(0).Width
                                           End If
-                                          If plot.Legend.TLab(labelIndex).CustomWidth = 1 Then
-                                             .LineWidth = plot.Legend.TLab(labelIndex).Width
+                                          If plot.Legend.TextLabels(labelIndex).CustomWidth = 1 Then
+                                             .LineWidth = plot.Legend.TextLabels(labelIndex).Width
                                           End If
 
                                           'set symbol height
-                                          legendScale = CSng(plot.Legend.GLab(0).SymbolSize * 0.01)
-                                          If plot.Legend.GLab(groupIndex).CustomSize = 0 Then
+                                          legendScale = CSng(plot.Legend.GroupLabels(0).SymbolSize * 0.01)
+                                          If plot.Legend.GroupLabels(groupIndex).CustomSize = 0 Then
                                              groupScale = 1
                                           Else
-                                             groupScale = CSng(plot.Legend.GLab(groupIndex).SymbolSize * 0.01)
+                                             groupScale = CSng(plot.Legend.GroupLabels(groupIndex).SymbolSize * 0.01)
                                           End If
                                           ' For example, text height 17 with both scales at 1
                                           ' gives a radius of 5.
@@ -823,7 +823,7 @@ Namespace Reporting
                                           ' Passes 2 and 3 never recompute the symbol radius. They
                                           ' read this stored value back, so any change to symbol
                                           ' scaling must be made here in pass 1.
-                                          plot.Legend.GLab(groupIndex).SymRadiusTrend = symbol.Radius
+                                          plot.Legend.GroupLabels(groupIndex).SymRadiusTrend = symbol.Radius
 
                                        Case 2
                                           textWidth = .TWidth
@@ -838,7 +838,7 @@ Namespace Reporting
                                           lineEntry.Line.Group(groupIndex).Style.Width = CInt(.LineWidth)
                                           'set symbol height
                                           'symbol height stored before in plotdraw boxes_draw routine
-                                          symbol.Radius = plot.Legend.GLab(groupIndex).SymRadiusTrend
+                                          symbol.Radius = plot.Legend.GroupLabels(groupIndex).SymRadiusTrend
                                           symbol.PcntSize = 100
 
                                        Case 3
@@ -853,7 +853,7 @@ Namespace Reporting
                                           End If
                                           'set symbol height
                                           'symbol height stored before in plotdraw boxes_draw routine
-                                          symbol.Radius = plot.Legend.GLab(groupIndex).SymRadiusTrend
+                                          symbol.Radius = plot.Legend.GroupLabels(groupIndex).SymRadiusTrend
                                           symbol.PcntSize = 100
                                           ' Because the symbol was fetched afresh at the top of
                                           ' the loop, pass 3 must repeat the shape override from
@@ -902,9 +902,9 @@ Namespace Reporting
                                           lineLength = .LineLength
                                           symbolLength = SpecialFunctions.Add(lineLength, halfSymbolBox)
 
-                                          If (plot.Legend.TLab(labelIndex).ShowVertSpace <> 0) Then
+                                          If (plot.Legend.TextLabels(labelIndex).ShowVertSpace <> 0) Then
                                              If groupIndex = lastGroup Then 'vertspace only once
-                                                plot.Legend.Entry(plot.Legend.EntryId).VerticalSpace = plot.Legend.TLab(labelIndex).VerticalSpace
+                                                plot.Legend.Entry(plot.Legend.EntryId).VerticalSpace = plot.Legend.TextLabels(labelIndex).VerticalSpace
                                              End If
                                           End If
 
@@ -920,9 +920,9 @@ Namespace Reporting
                                              ' box, so the column is wider than the line drawn in
                                              ' pass 3.
                                              .WidthSymbol = symbolLength
-                                             If (plot.Legend.TLab(labelIndex).ShowVertSpace <> 0) Then
+                                             If (plot.Legend.TextLabels(labelIndex).ShowVertSpace <> 0) Then
                                                 If groupIndex = lastGroup Then 'vertspace only once
-                                                   .VerticalSpace = plot.Legend.TLab(labelIndex).VerticalSpace
+                                                   .VerticalSpace = plot.Legend.TextLabels(labelIndex).VerticalSpace
                                                 End If
                                              End If
                                           End With
@@ -946,12 +946,12 @@ Namespace Reporting
                                                            plot.Legend.Entry(plot.Legend.EntryId).Vert)
 
                                           'do we have title ?
-                                          If (plot.Legend.TLab(labelIndex).CustomTitle = 1) AndAlso (groupIndex = firstGroup) Then
+                                          If (plot.Legend.TextLabels(labelIndex).CustomTitle = 1) AndAlso (groupIndex = firstGroup) Then
                                              titleBoxWidth = plot.Legend.Entry(plot.Legend.EntryId).WidthEntry
                                              'use the combined width for the title
                                              'x
                                              titleLeft = CSng(plot.Legend.Left + plot.Legend.MarginInside(0)) + plot.Legend.Entry(plot.Legend.EntryId).HortSymbol
-                                             PlotFormFactory.DrawText(titleText, titleBoxWidth, titleHeight, CInt(titleLeft), entryTop, 1, g)
+                                             PlotFormFactory.DrawTextLine(titleText, titleBoxWidth, titleHeight, CInt(titleLeft), entryTop, 1, g)
                                              If plot.Legend.Orientation = 0 Then
                                                 entryTop = CInt(entryTop + titleHeight)
                                              End If
@@ -1004,7 +1004,7 @@ Namespace Reporting
 
                                           ' The text box height is the line box height, while the
                                           ' text is positioned against the combined height.
-                                          PlotFormFactory.DrawText(entryText, textWidth, lineBoxHeight, CInt(textLeft), textTop, 1, g)
+                                          PlotFormFactory.DrawTextLine(entryText, textWidth, lineBoxHeight, CInt(textLeft), textTop, 1, g)
 
                                           symbolX = CSng(plot.Legend.Left + plot.Legend.MarginInside(0)) + plot.Legend.Entry(plot.Legend.EntryId).HortSymbol + _
                                             plot.Legend.Entry(plot.Legend.EntryId).SymbolSpace / 2
@@ -1038,10 +1038,10 @@ Namespace Reporting
                                     'add vertical space between lines if necessary
                                     '-------------------------------------
                                     If (plot.Legend.Orientation = 0) AndAlso _
-                                       ((plot.Legend.TLab(labelIndex).ShowVertSpace <> 0) And (groupIndex = lastGroup)) Then
+                                       ((plot.Legend.TextLabels(labelIndex).ShowVertSpace <> 0) And (groupIndex = lastGroup)) Then
                                        ' Vertical space is added once per label, after its last
                                        ' shown group, and only in vertical orientation.
-                                       plot.Legend.VertPosition += plot.Legend.TLab(labelIndex).VerticalSpace
+                                       plot.Legend.VertPosition += plot.Legend.TextLabels(labelIndex).VerticalSpace
                                     End If
                                     'adjust legend max box height within the entry for column splitting
                                     '--------------------------------------

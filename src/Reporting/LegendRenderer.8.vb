@@ -49,10 +49,10 @@ Partial Module LegendRenderer
             ReDim GridLine2(1)
             ReDim Box.Side(1)
 
-            Legend.Reset()
+            Legend.InitializeMargins()
             Labs.Reset()
-            PD.Reset()
-            Meta.Reset()
+            PD.AllocateArrays()
+            Meta.AllocateArrays()
             Ex.Version = 0
             Ex.Custom = 0
             ' Sample layout sizes. One factor gives 4 groups of 1 subgroup, or 1 group for
@@ -167,7 +167,7 @@ Partial Module LegendRenderer
 
             ' The frame is set up, but ShowBackgroundFrame below keeps it hidden until it is
             ' switched on.
-            PD.BackgroundFrame.Initialize(_ObjectNumType.One, _LineDirection.Diagonal, 4, Color.Black)
+            PD.BackgroundFrame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 4, Color.Black)
             PD.BackgroundFrameAddEnds.SetActive(0)
             PD.BackgroundFill.Initialize(Color.White)
             PD.InteriorFill.Initialize(Color.White)
@@ -264,7 +264,7 @@ Partial Module LegendRenderer
             Box.Side(0).BoxFill.Assign(255, 134)
             Box.Side(1).BoxFill.Assign(255, 134)
             ErrBar.Fill.Assign(255, 162)
-            HP.Histo.FillG.Assign(255, 106)
+            HP.Histo.FillG.ApplyColors(255, 106)
             PTile.Assign(255, 144)
             DotPlot.SetTransparency(255, 78) ' Transparent to show mirror dot plot.
             ' Stack default applied after the transparency call above.
@@ -283,20 +283,20 @@ Partial Module LegendRenderer
             ' Add text on the median line.
             DataLabelPosition = 4 ' middle of median
             DataLabel.Assign(0, "")
-            DataLabel.SetPosition(14)
+            DataLabel.ApplyLayoutPreset(14)
 
             ' Box
             Labs.Title1(2).SetText(1, StringTable.ReadString(564964))
-            Labs.Title1(2).SetPosition(2)
+            Labs.Title1(2).ApplyLayoutPreset(2)
             Labs.Title2(2).SetText(1, StringTable.ReadString(230843))
-            Labs.Title2(2).SetPosition(2)
+            Labs.Title2(2).ApplyLayoutPreset(2)
             LabelSetup.ApplyDefaultTitles(Labs)
 
             ' X Axis Label
             Select Case e
                 Case _ProcDataInputType.MeansPlot, _ProcDataInputType.DiffsPlot, _ProcDataInputType.DiffsPlot1
                     Labs.Title1(3).SetText(1, StringTable.ReadString(565694))
-                    Labs.Title1(3).SetPosition(2)
+                    Labs.Title1(3).ApplyLayoutPreset(2)
             End Select
 
             ' LegendBP
@@ -311,8 +311,8 @@ Partial Module LegendRenderer
                 With LegendBP.Lab(Groups)
                     .TxT.Assign(1, StringTable.ReadString(565701) & Groups.ToString)
                     .Title.SetCaption(1, StringTable.ReadString(97105))
-                    .TxT.SetPosition(2)
-                    .Title.SetPosition(2)
+                    .TxT.ApplyLayoutPreset(2)
+                    .Title.ApplyLayoutPreset(2)
                     .SymbolSize = 100
                     .Width = 100
                     .Show = 1
@@ -345,7 +345,7 @@ Partial Module LegendRenderer
                 Legend.EntryOrder(GroupId) = GroupId
             Next GroupId
             Legend.Fill.Initialize(Color.White)
-            Legend.Frame.Initialize(_ObjectNumType.One, _LineDirection.Diagonal, 1, Color.Black)
+            Legend.Frame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 1, Color.Black)
             Legend.FrameAddEnds.SetActive(0)
 
             ' <<<<<<<<<<Legend Label>>>>>>>>>>>>>>>>>>>>>>>>>>>
@@ -358,9 +358,9 @@ Partial Module LegendRenderer
             ' is used.
             F = CellClassifier.ChooseByFlag(NumFactors, F, StringTable.ReadString(564978))
             Legend.Label.SetCaption(1, F)
-            Legend.Label.SetPosition(5)
+            Legend.Label.ApplyLayoutPreset(5)
             Legend.Label2.SetCaption(0, StringTable.ReadString(29079))
-            Legend.Label2.SetPosition(5)
+            Legend.Label2.ApplyLayoutPreset(5)
 
             Legend.ShiftH = 0
             Legend.ShiftV = 0
@@ -398,9 +398,9 @@ Partial Module LegendRenderer
             ' GLab
             Legend.NumGLab = NumSyms
             ' GLab has NumSyms + 1 entries, and all of them, including 0, are configured.
-            ReDim Legend.GLab(Legend.NumGLab)
+            ReDim Legend.GroupLabels(Legend.NumGLab)
             For GroupId = 0 To Legend.NumGLab
-                PlotRenderer3.ConfigureLegendGroup(1, GroupId, Legend.GLab(GroupId))
+                PlotRenderer3.ConfigureLegendGroup(1, GroupId, Legend.GroupLabels(GroupId))
             Next GroupId
             Legend.GLabUseActualSymSize = 1
             Legend.VertSpacingType = 1
@@ -413,9 +413,9 @@ Partial Module LegendRenderer
             ' branches below, because they write TLab(5) to TLab(8). If it gives 4 there, those
             ' writes go past the end of the array.
             Legend.NumTLab = CellClassifier.ChooseByFlag(NumFactors, 4, 8)
-            ReDim Legend.TLab(Legend.NumTLab)
+            ReDim Legend.TextLabels(Legend.NumTLab)
             For SubgroupId = 0 To Legend.NumTLab
-                PlotRenderer3.ConfigureLegendGroup(2, SubgroupId, Legend.TLab(SubgroupId))
+                PlotRenderer3.ConfigureLegendGroup(2, SubgroupId, Legend.TextLabels(SubgroupId))
             Next SubgroupId
 
             ' Summary, means and difference input use a second label that depends on the input
@@ -436,37 +436,37 @@ Partial Module LegendRenderer
                 ' the texts of 1 to 3, and 7 and 8 share one text. Entry 0 is configured but gets
                 ' no text.
                 If NumFactors = 1 Then
-                    Legend.TLab(1).TxT.Text = StringTable.ReadString(120131)
-                    Legend.TLab(2).TxT.Text = Sub2Name
-                    Legend.TLab(3).TxT.Text = StringTable.ReadString(120254)
-                    Legend.TLab(4).TxT.Text = StringTable.ReadString(108516)
+                    Legend.TextLabels(1).TxT.Text = StringTable.ReadString(120131)
+                    Legend.TextLabels(2).TxT.Text = Sub2Name
+                    Legend.TextLabels(3).TxT.Text = StringTable.ReadString(120254)
+                    Legend.TextLabels(4).TxT.Text = StringTable.ReadString(108516)
                 Else
-                    Legend.TLab(1).TxT.Text = StringTable.ReadString(120131)
-                    Legend.TLab(2).TxT.Text = Sub2Name
-                    Legend.TLab(3).TxT.Text = StringTable.ReadString(120254)
+                    Legend.TextLabels(1).TxT.Text = StringTable.ReadString(120131)
+                    Legend.TextLabels(2).TxT.Text = Sub2Name
+                    Legend.TextLabels(3).TxT.Text = StringTable.ReadString(120254)
 
-                    Legend.TLab(4).TxT.Text = StringTable.ReadString(120131)
-                    Legend.TLab(5).TxT.Text = Sub2Name
-                    Legend.TLab(6).TxT.Text = StringTable.ReadString(120254)
-                    Legend.TLab(7).TxT.Text = StringTable.ReadString(108516)
-                    Legend.TLab(8).TxT.Text = StringTable.ReadString(108516)
+                    Legend.TextLabels(4).TxT.Text = StringTable.ReadString(120131)
+                    Legend.TextLabels(5).TxT.Text = Sub2Name
+                    Legend.TextLabels(6).TxT.Text = StringTable.ReadString(120254)
+                    Legend.TextLabels(7).TxT.Text = StringTable.ReadString(108516)
+                    Legend.TextLabels(8).TxT.Text = StringTable.ReadString(108516)
                 End If
             Else
                 If NumFactors = 1 Then
-                    Legend.TLab(1).TxT.Text = StringTable.ReadString(565718)
-                    Legend.TLab(2).TxT.Text = StringTable.ReadString(108694)
-                    Legend.TLab(3).TxT.Text = StringTable.ReadString(565741)
-                    Legend.TLab(4).TxT.Text = StringTable.ReadString(108516)
+                    Legend.TextLabels(1).TxT.Text = StringTable.ReadString(565718)
+                    Legend.TextLabels(2).TxT.Text = StringTable.ReadString(108694)
+                    Legend.TextLabels(3).TxT.Text = StringTable.ReadString(565741)
+                    Legend.TextLabels(4).TxT.Text = StringTable.ReadString(108516)
                 Else
-                    Legend.TLab(1).TxT.Text = StringTable.ReadString(565718)
-                    Legend.TLab(2).TxT.Text = StringTable.ReadString(108694)
-                    Legend.TLab(3).TxT.Text = StringTable.ReadString(565741)
+                    Legend.TextLabels(1).TxT.Text = StringTable.ReadString(565718)
+                    Legend.TextLabels(2).TxT.Text = StringTable.ReadString(108694)
+                    Legend.TextLabels(3).TxT.Text = StringTable.ReadString(565741)
 
-                    Legend.TLab(4).TxT.Text = StringTable.ReadString(565718)
-                    Legend.TLab(5).TxT.Text = StringTable.ReadString(108694)
-                    Legend.TLab(6).TxT.Text = StringTable.ReadString(565741)
-                    Legend.TLab(7).TxT.Text = StringTable.ReadString(108516)
-                    Legend.TLab(8).TxT.Text = StringTable.ReadString(108516)
+                    Legend.TextLabels(4).TxT.Text = StringTable.ReadString(565718)
+                    Legend.TextLabels(5).TxT.Text = StringTable.ReadString(108694)
+                    Legend.TextLabels(6).TxT.Text = StringTable.ReadString(565741)
+                    Legend.TextLabels(7).TxT.Text = StringTable.ReadString(108516)
+                    Legend.TextLabels(8).TxT.Text = StringTable.ReadString(108516)
                 End If
             End If
 
@@ -475,9 +475,9 @@ Partial Module LegendRenderer
             Legend.VLabWidthSource = 0
             ' Bound 1 gives two entries, 0 and 1. The same holds for SLab below.
             Legend.NumVLab = 1
-            ReDim Legend.VLab(Legend.NumVLab)
+            ReDim Legend.ValueLabels2(Legend.NumVLab)
             For SubgroupId = 0 To Legend.NumVLab
-                PlotRenderer3.ConfigureLegendGroup(3, SubgroupId, Legend.VLab(SubgroupId))
+                PlotRenderer3.ConfigureLegendGroup(3, SubgroupId, Legend.ValueLabels2(SubgroupId))
             Next SubgroupId
 
             ' SLab
@@ -485,9 +485,9 @@ Partial Module LegendRenderer
             Legend.SLabUseActualSymSize = 1
             Legend.SLabDisplayAsSquares = 0
             Legend.NumSLab = 1
-            ReDim Legend.SLab(Legend.NumSLab)
+            ReDim Legend.SymbolLabels(Legend.NumSLab)
             For j = 0 To Legend.NumSLab
-                PlotRenderer3.ConfigureLegendGroup(4, j, Legend.SLab(j))
+                PlotRenderer3.ConfigureLegendGroup(4, j, Legend.SymbolLabels(j))
             Next j
 
             ' Line
@@ -504,11 +504,11 @@ Partial Module LegendRenderer
                 If e = _ProcDataInputType.DiffsPlot Or e = _ProcDataInputType.DiffsPlot1 Then
                     .Active = 1
                     .Txt = StringTable.ReadString(5922)
-                    .Line.Initialize(_ObjectNumType.One, _ObjectFormatSource.SingleBase, 0, 0, 0, 17, 1, Color.Red)
+                    .Line.ConfigureDetailed(_ObjectNumType.One, _ObjectFormatSource.SingleBase, 0, 0, 0, 17, 1, Color.Red)
                 Else
                     .Active = 0
                     .Txt = ""
-                    .Line.Initialize(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
+                    .Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
                 End If
                 .LineAddEnds.SetActive(1)
             End With
@@ -517,7 +517,7 @@ Partial Module LegendRenderer
             With GridLine2(1)
                 .Active = 0
                 .Txt = ""
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 1, Color.DarkBlue)
                 .LineAddEnds.SetActive(1)
             End With
 
@@ -525,14 +525,14 @@ Partial Module LegendRenderer
             With GridLine1(0) ' Reference lines
                 .Active = 0
                 .Txt = ""
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
                 .LineAddEnds.SetActive(1)
             End With
 
             With GridLine2(0)
                 .Active = 0
                 .Txt = ""
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.DarkRed)
                 .LineAddEnds.SetActive(1)
             End With
 
@@ -553,48 +553,48 @@ Partial Module LegendRenderer
             With Axis(0)
                 .Active = 1
                 .CrossesAxis = ""
-                .TickMajor.Initialize(1, 1, 6, 0, Color.Black)
-                .TickMinor.Initialize(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(1, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 1  ' 0=arithmetic 1=log
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 1
             End With
             With Axis(1)
                 .Active = 0
                 .CrossesAxis = ""
-                .TickMajor.Initialize(0, 1, 6, 0, Color.Black)
-                .TickMinor.Initialize(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(0, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 1  ' 0=arithmetic 1=log
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 0
             End With
             With Axis(2)
                 .Active = 0
                 .CrossesAxis = ""
-                .TickMajor.Initialize(0, 1, 6, 0, Color.Black)
-                .TickMinor.Initialize(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(0, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 0  ' 0=arithmetic 1=log
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 0
             End With
             With Axis(3)
                 .Active = 1
                 .CrossesAxis = ""
-                .TickMajor.Initialize(1, 1, 6, 0, Color.Black)
-                .TickMinor.Initialize(0, 1, 3, 0, Color.Black)
+                .TickMajor.ConfigureDefault(1, 1, 6, 0, Color.Black)
+                .TickMinor.ConfigureDefault(0, 1, 3, 0, Color.Black)
                 .Scale = 0  ' 0=arithmetic 1=log
                 .LogBaseId = 8
                 .LogFormat = 0
-                .Line.Initialize(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
+                .Line.Configure(_ObjectNumType.One, _LineDirection.Vertical, 1, Color.Black)
                 .LineAddEnds.SetActive(1)
                 .Line.Active = 1
             End With
@@ -617,18 +617,18 @@ Partial Module LegendRenderer
                 End Select
             End If
             Axis(0).Label.SetText(1, F) ' Y axis
-            Axis(0).Label.SetPosition(8) ' Offset value is overwriten by the axis label position table.
+            Axis(0).Label.ApplyLayoutPreset(8) ' Offset value is overwriten by the axis label position table.
             ' The order of overwrites is symetric so that the axis and axes labels alternate sides.
-            Axis(0).Label.SetPosition(6)
+            Axis(0).Label.ApplyLayoutPreset(6)
             Axis(1).Label.SetText(0, F) ' Y axis 2
-            Axis(1).Label.SetPosition(8)
-            Axis(1).Label.SetPosition(7)
+            Axis(1).Label.ApplyLayoutPreset(8)
+            Axis(1).Label.ApplyLayoutPreset(7)
             Axis(2).Label.SetText(0, StringTable.ReadString(564971)) ' X axis
-            Axis(2).Label.SetPosition(7)
-            Axis(2).Label.SetPosition(8)
+            Axis(2).Label.ApplyLayoutPreset(7)
+            Axis(2).Label.ApplyLayoutPreset(8)
             Axis(3).Label.SetText(1, StringTable.ReadString(564971))
-            Axis(3).Label.SetPosition(6)
-            Axis(3).Label.SetPosition(8)
+            Axis(3).Label.ApplyLayoutPreset(6)
+            Axis(3).Label.ApplyLayoutPreset(8)
 
             ' REF
             With Axis(0) ' Vertical axis
@@ -650,9 +650,9 @@ Partial Module LegendRenderer
                 .Ref.MinLineStr = ""
                 .Ref.MinRefPtStr = ""
                 .Ref.Label.SetFormat(1, "")
-                .Ref.Label.SetPosition(3)
-                .Ref.Label.SetPosition(4)
-                .Ref.Format.Initialize(0)
+                .Ref.Label.ApplyLayoutPreset(3)
+                .Ref.Label.ApplyLayoutPreset(4)
+                .Ref.Format.SetDefaults(0)
                 .Ref.Characters = 8
                 .Ref.NumRefs = 0
                 ' NumRefs of 0 still leaves one slot, index 0, which is cleared next.
@@ -691,9 +691,9 @@ Partial Module LegendRenderer
                 .Ref.MinLineStr = ""
                 .Ref.MinRefPtStr = ""
                 .Ref.Label.SetFormat(1, "")
-                .Ref.Label.SetPosition(4)
-                .Ref.Label.SetPosition(3)
-                .Ref.Format.Initialize(0)
+                .Ref.Label.ApplyLayoutPreset(4)
+                .Ref.Label.ApplyLayoutPreset(3)
+                .Ref.Format.SetDefaults(0)
                 .Ref.Characters = 8
                 .Ref.NumRefs = 0
                 ReDim .Ref.RefValue(.Ref.NumRefs)
@@ -712,18 +712,18 @@ Partial Module LegendRenderer
             End With
 
             ' Grid lines
-            Grid25.Initialize(2)
-            Grid50.Initialize(2)
-            Grid75.Initialize(2)
+            Grid25.ApplyPreset(2)
+            Grid50.ApplyPreset(2)
+            Grid75.ApplyPreset(2)
 
-            Axis(0).GridMajor.Initialize(0)
-            Axis(0).GridMinor.Initialize(0)
-            Axis(1).GridMajor.Initialize(0)
-            Axis(1).GridMinor.Initialize(0)
-            Axis(2).GridMajor.Initialize(1)
-            Axis(2).GridMinor.Initialize(1)
-            Axis(3).GridMajor.Initialize(1)
-            Axis(3).GridMinor.Initialize(1)
+            Axis(0).GridMajor.ApplyPreset(0)
+            Axis(0).GridMinor.ApplyPreset(0)
+            Axis(1).GridMajor.ApplyPreset(0)
+            Axis(1).GridMinor.ApplyPreset(0)
+            Axis(2).GridMajor.ApplyPreset(1)
+            Axis(2).GridMinor.ApplyPreset(1)
+            Axis(3).GridMajor.ApplyPreset(1)
+            Axis(3).GridMinor.ApplyPreset(1)
 
             ' Runs last, so anything it assigns takes precedence over the values above.
             InitializeDefaults()

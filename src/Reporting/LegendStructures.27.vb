@@ -189,7 +189,7 @@ Namespace Reporting
                 Next
 
                 idx += 1
-                Call PointDefaults.LoadFromString(fields(idx))
+                Call PointDefaults.Parse(fields(idx))
 
                 idx += 1
                 Call CLInd.Parse(fields(idx))
@@ -307,7 +307,7 @@ Namespace Reporting
                 Call Line45.Parse(fields(idx))
 
                 idx += 1
-                Call Line45Fill.ParseFillFormat(fields(idx))
+                Call Line45Fill.Parse(fields(idx))
 
                 idx += 1
                 Line45FillActive = CInt(NumberParser2.ParseNumericText(fields(idx)))
@@ -494,7 +494,7 @@ Namespace Reporting
                 Next
 
                 idx += 1
-                Call PointDefaults.LoadFromString(fields(idx))
+                Call PointDefaults.Parse(fields(idx))
 
                 idx += 1
                 Call CLInd.Parse(fields(idx))

@@ -99,7 +99,7 @@ Partial Module LegendStructures
                 For m = 0 To NumPaintListBoxOrder
                     j = j + 1 : PaintListBoxOrder(m) = CInt(NumberParser2.ParseNumericText(e(j)))
                 Next m
-                j = j + 1 : PointDefaults.LoadFromString(e(j))
+                j = j + 1 : PointDefaults.Parse(e(j))
                 j = j + 1 : CLInd.Deserialize(e(j))
                 j = j + 1 : CLMean.Deserialize(e(j))
                 j = j + 1 : ConBand.Deserialize(e(j))
@@ -121,16 +121,16 @@ Partial Module LegendStructures
                 j = j + 1 : RobRegM.Deserialize(e(j))
                 j = j + 1 : RobRegQ.Deserialize(e(j))
                 j = j + 1 : Spline.Deserialize(e(j))
-                j = j + 1 : CLIndFill.Deserialize(e(j))
-                j = j + 1 : CLMeanFill.Deserialize(e(j))
-                j = j + 1 : ConBandFill.Deserialize(e(j))
-                j = j + 1 : ProbEllipseFill.Deserialize(e(j))
-                j = j + 1 : RegFill.Deserialize(e(j))
-                j = j + 1 : PolyFill.Deserialize(e(j))
-                j = j + 1 : LoessFill.Deserialize(e(j))
-                j = j + 1 : SplineFill.Deserialize(e(j))
-                j = j + 1 : MedSmoothFill.Deserialize(e(j))
-                j = j + 1 : ConnFill.Deserialize(e(j))
+                j = j + 1 : CLIndFill.Parse(e(j))
+                j = j + 1 : CLMeanFill.Parse(e(j))
+                j = j + 1 : ConBandFill.Parse(e(j))
+                j = j + 1 : ProbEllipseFill.Parse(e(j))
+                j = j + 1 : RegFill.Parse(e(j))
+                j = j + 1 : PolyFill.Parse(e(j))
+                j = j + 1 : LoessFill.Parse(e(j))
+                j = j + 1 : SplineFill.Parse(e(j))
+                j = j + 1 : MedSmoothFill.Parse(e(j))
+                j = j + 1 : ConnFill.Parse(e(j))
                 j = j + 1 : Sun.Deserialize(e(j))
                 j = j + 1 : Symbols.Deserialize(e(j))
                 j = j + 1 : ExtraSymbols.Deserialize(e(j))
@@ -140,7 +140,7 @@ Partial Module LegendStructures
                 j = j + 1 : Yfactor = CDbl(NumberParser2.ParseNumericText(e(j)))
                 j = j + 1 : ExtraLines2.ParseLimits(e(j))
                 j = j + 1 : Line45.Parse(e(j))
-                j = j + 1 : Line45Fill.Deserialize(e(j))
+                j = j + 1 : Line45Fill.Parse(e(j))
                 j = j + 1 : Line45FillActive = CInt(NumberParser2.ParseNumericText(e(j)))
                 j = j + 1 : Line45FillDirection = CInt(NumberParser2.ParseNumericText(e(j)))
                 j = j + 1 : Line45FillTransparency = CInt(NumberParser2.ParseNumericText(e(j)))
@@ -242,7 +242,7 @@ Partial Module LegendStructures
             e = e & d & GridLine2(0).Serialize
             e = e & d & GridLine2(1).Serialize
             e = e & d & Labs.SerializeFourTitles
-            e = e & d & Legend.Serialize
+            e = e & d & Legend.ToFingerprint
             e = e & d & Meta.Serialize
             ' Writes NumPaintListBoxOrder + 1 values, from index 0 through the count.
             For f = 0 To NumPaintListBoxOrder

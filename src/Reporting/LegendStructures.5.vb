@@ -63,7 +63,7 @@ Partial Module LegendStructures
          If (P <= 3) Then
             Version = 0
             FillType = 0
-            Fill.Add("")
+            Fill.Parse("")
             Transparency = 0
             TransparencyType = 0
          Else
@@ -75,7 +75,7 @@ Partial Module LegendStructures
             Max += 1
             ' The fill's own text is carried as one field, so it cannot contain this separator
             ' without shifting TransparencyType and Transparency.
-            Fill.Add(Temps(Max))
+            Fill.Parse(Temps(Max))
             Max += 1
             TransparencyType = CInt(NumberParser2.ParseNumericText(Temps(Max)))
             Max += 1

@@ -27,7 +27,7 @@ Namespace Reporting
             ' Errors raised before this line are not trapped here. After it, any error goes to
             ' ErrHandler and then to LexitH, so the output view and cursor are restored.
             On Error GoTo ErrHandler
-            StringTables2.LoadPanelStrings(ISt, _footnotes)
+            StringTables2.LoadStringTable(ISt, _footnotes)
 
             SpecialFunctions.ParseNumber(_panelObjects(13).V(0), _context.Drift, _pageIndex)
 
@@ -332,7 +332,7 @@ Namespace Reporting
 
             Report.Ptt.Line3a = ""
             Report.Ptt.Line3b = ""
-            GlobalSettings.ReportState.ActiveFlag = 0
+            GlobalSettings.CurrentSheetFormat.ActiveFlag = 0
 
             If _panelObjects(196).V(0) <> 0 Then WriteMainReport()
             If _panelObjects(20).V(0) <> 0 Then WriteSweepReport()

@@ -27,7 +27,7 @@ Partial Module MosaicPlotting
 
         'Setup graphical parameters
         MP.Meta.InitializeAxes(MP.PD.Orientation)
-        MP.PD.Initialize()
+        MP.PD.AllocateArrays()
         AxisHelper.ApplyAxisLabels(MP.Axis, MosaicIn.SPL.Labels)
 
         Dim i As Integer
@@ -231,7 +231,7 @@ Partial Module MosaicPlotting
                 'Supply limits if necessary
                 Ymin = 0.0
                 Ymax = 100.0
-                MP.PD.N = n
+                MP.PD.PointCount = n
                 ' With no rows, Xo and Yo are still 0, so both ranges become 0..1.
                 If n = 0 Then
                     Xmin = Xo
@@ -302,14 +302,14 @@ Partial Module MosaicPlotting
 
                 'Set axis labels
                 If MP.Meta.Rotated Then
-                    tTitle1 = MosaicIn.SPL.Labels.T1
-                    tTitle2 = MosaicIn.SPL.Labels.T2
-                    tTitle3 = MosaicIn.SPL.Labels.T3
-                    tTitle4 = MosaicIn.SPL.Labels.T4
-                    MosaicIn.SPL.Labels.T1 = tTitle2
-                    MosaicIn.SPL.Labels.T2 = tTitle1
-                    MosaicIn.SPL.Labels.T3 = tTitle4
-                    MosaicIn.SPL.Labels.T4 = tTitle3
+                    tTitle1 = MosaicIn.SPL.Labels.TextLabel1
+                    tTitle2 = MosaicIn.SPL.Labels.TextLabel2
+                    tTitle3 = MosaicIn.SPL.Labels.TextLabel3
+                    tTitle4 = MosaicIn.SPL.Labels.TextLabel4
+                    MosaicIn.SPL.Labels.TextLabel1 = tTitle2
+                    MosaicIn.SPL.Labels.TextLabel2 = tTitle1
+                    MosaicIn.SPL.Labels.TextLabel3 = tTitle4
+                    MosaicIn.SPL.Labels.TextLabel4 = tTitle3
                 End If
 
                 PlotRenderer3.FillTemplateText(MP.Axis(MP.Meta.HighGroup).Label, MosaicIn.SPL)
@@ -357,10 +357,10 @@ Partial Module MosaicPlotting
                 MP.Meta.Min(m) = MP.Axis(MP.Meta.LoNum).Ref.Minimum
 
                 'Plot secondary and optional gridlines
-                AxisHelper.DrawGridLines(MP.Axis(MP.Meta.LoNum), Gr, 0)
-                AxisHelper.DrawGridLines(MP.Axis(MP.Meta.HiNum), Gr, 0)
-                AxisHelper.DrawGridLines(MP.Axis(MP.Meta.LowGroup), Gr, 0)
-                AxisHelper.DrawGridLines(MP.Axis(MP.Meta.HighGroup), Gr, 0)
+                ForestPlotRenderer.MeasureAxisLabels(MP.Axis(MP.Meta.LoNum), Gr, 0)
+                ForestPlotRenderer.MeasureAxisLabels(MP.Axis(MP.Meta.HiNum), Gr, 0)
+                ForestPlotRenderer.MeasureAxisLabels(MP.Axis(MP.Meta.LowGroup), Gr, 0)
+                ForestPlotRenderer.MeasureAxisLabels(MP.Axis(MP.Meta.HighGroup), Gr, 0)
                 'Plot extra data lines
                 PlotFormFactory.BuildExtraLines(MP.NumExtraLines, MP.ExtraLines, MP.ExtraLineAddEnds, MP.GridLine1(0), MP.GridLine2(0), MP.GridLine1(1), MP.GridLine2(1))
 

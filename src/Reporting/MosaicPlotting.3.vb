@@ -21,7 +21,7 @@ Partial Module MosaicPlotting
 		Mos.Meta.InitializeAxes(Mos.PD.Orientation)
 
 		'Initialize the plot defaults
-		Mos.PD.InitializePlotDefaults()
+		Mos.PD.AllocateArrays()
 
 		'Initialize the axis parameters
 		AxisHelper.InitializeAxisParms(Mos.Axis, Inp.SPL.Labels)
@@ -221,7 +221,7 @@ Partial Module MosaicPlotting
 				' above.
 				YMax = 100
 				YMin = 0
-				Mos.PD.N = PN
+				Mos.PD.PointCount = PN
 
 				' PN counts every row, so it is 0 only with no rows. XVal and YVal are then still
 				' 0, and both ranges become 0 to 1 so they are never empty.
@@ -290,14 +290,14 @@ Partial Module MosaicPlotting
 				' The swap writes into Inp.SPL, so it persists after return and a second call
 				' swaps back. It must come before FillTemplateText, which reads these labels.
 				If Mos.Meta.Rotated Then
-					Dim T1 As String = Inp.SPL.Labels.T1
-					Dim T2 As String = Inp.SPL.Labels.T2
-					Dim T3 As String = Inp.SPL.Labels.T3
-					Dim T4 As String = Inp.SPL.Labels.T4
-					Inp.SPL.Labels.T1 = T2
-					Inp.SPL.Labels.T2 = T1
-					Inp.SPL.Labels.T3 = T4
-					Inp.SPL.Labels.T4 = T3
+					Dim T1 As String = Inp.SPL.Labels.TextLabel1
+					Dim T2 As String = Inp.SPL.Labels.TextLabel2
+					Dim T3 As String = Inp.SPL.Labels.TextLabel3
+					Dim T4 As String = Inp.SPL.Labels.TextLabel4
+					Inp.SPL.Labels.TextLabel1 = T2
+					Inp.SPL.Labels.TextLabel2 = T1
+					Inp.SPL.Labels.TextLabel3 = T4
+					Inp.SPL.Labels.TextLabel4 = T3
 				End If
 
 				'Make sure the base labels get put in
@@ -340,10 +340,10 @@ Partial Module MosaicPlotting
 				Mos.Meta.Min(iY) = Mos.Axis(Mos.Meta.LoNum).Ref.Minimum
 
 				'Draw the axes one at a time
-				Call AxisHelper.PlotAxis(Mos.Axis(Mos.Meta.LoNum), G1, 0)
-				Call AxisHelper.PlotAxis(Mos.Axis(Mos.Meta.HiNum), G1, 0)
-				Call AxisHelper.PlotAxis(Mos.Axis(Mos.Meta.LowGroup), G1, 0)
-				Call AxisHelper.PlotAxis(Mos.Axis(Mos.Meta.HighGroup), G1, 0)
+				Call ForestPlotRenderer.MeasureAxisLabels(Mos.Axis(Mos.Meta.LoNum), G1, 0)
+				Call ForestPlotRenderer.MeasureAxisLabels(Mos.Axis(Mos.Meta.HiNum), G1, 0)
+				Call ForestPlotRenderer.MeasureAxisLabels(Mos.Axis(Mos.Meta.LowGroup), G1, 0)
+				Call ForestPlotRenderer.MeasureAxisLabels(Mos.Axis(Mos.Meta.HighGroup), G1, 0)
 
 				'Make the grid lines
 				Call PlotFormFactory.BuildExtraLines(Mos.NumExtraLines, Mos.ExtraLines, Mos.ExtraLineAddEnds, Mos.GridLine1(Bottom), Mos.GridLine2(Bottom), Mos.GridLine1(Top), Mos.GridLine2(Top))

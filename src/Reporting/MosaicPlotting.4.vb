@@ -36,7 +36,7 @@ Partial Module MosaicPlotting
         e.Meta.InitializeAxes(e.PD.Orientation)
 
         'initialize local ParmSets
-        e.PD.InitializeParms()
+        e.PD.AllocateArrays()
 
         AxisHelper.InitializeAxisLabels(e.Axis, d.SPL.Labels)
 
@@ -279,7 +279,7 @@ Partial Module MosaicPlotting
                 Ymax = 100
                 Ymin = 0.0#
 
-                e.PD.N = iout
+                e.PD.PointCount = iout
                 ' With no rows, XOut and YOut are still 0, so both ranges become 0 to 1 and not an
                 ' empty range.
                 If iout = 0 Then
@@ -350,14 +350,14 @@ Partial Module MosaicPlotting
 
                 'The label group order corrects the formatting of the labels when they are rotated
                 If e.Meta.Rotated Then
-                    XgrpName = d.SPL.Labels.T1
-                    ygrpname = d.SPL.Labels.T2
-                    TitleGrp3 = d.SPL.Labels.T3
-                    TitleGrp4 = d.SPL.Labels.T4
-                    d.SPL.Labels.T1 = ygrpname
-                    d.SPL.Labels.T2 = XgrpName
-                    d.SPL.Labels.T3 = TitleGrp4
-                    d.SPL.Labels.T4 = TitleGrp3
+                    XgrpName = d.SPL.Labels.TextLabel1
+                    ygrpname = d.SPL.Labels.TextLabel2
+                    TitleGrp3 = d.SPL.Labels.TextLabel3
+                    TitleGrp4 = d.SPL.Labels.TextLabel4
+                    d.SPL.Labels.TextLabel1 = ygrpname
+                    d.SPL.Labels.TextLabel2 = XgrpName
+                    d.SPL.Labels.TextLabel3 = TitleGrp4
+                    d.SPL.Labels.TextLabel4 = TitleGrp3
                 End If
 
 
@@ -400,10 +400,10 @@ Partial Module MosaicPlotting
                 e.Meta.Min(iy) = e.Axis(e.Meta.LoNum).Ref.Minimum
 
                 'Axis at 0
-                AxisHelper.PositionAxis(e.Axis(e.Meta.LoNum), g1, 0)
-                AxisHelper.PositionAxis(e.Axis(e.Meta.HiNum), g1, 0)
-                AxisHelper.PositionAxis(e.Axis(e.Meta.LowGroup), g1, 0)
-                AxisHelper.PositionAxis(e.Axis(e.Meta.HighGroup), g1, 0)
+                ForestPlotRenderer.MeasureAxisLabels(e.Axis(e.Meta.LoNum), g1, 0)
+                ForestPlotRenderer.MeasureAxisLabels(e.Axis(e.Meta.HiNum), g1, 0)
+                ForestPlotRenderer.MeasureAxisLabels(e.Axis(e.Meta.LowGroup), g1, 0)
+                ForestPlotRenderer.MeasureAxisLabels(e.Axis(e.Meta.HighGroup), g1, 0)
 
 
                 PlotFormFactory.BuildExtraLines(e.NumExtraLines, e.ExtraLines, e.ExtraLineAddEnds, e.GridLine1(0), e.GridLine2(0), e.GridLine1(1), e.GridLine2(1))

@@ -32,7 +32,7 @@ Friend NotInheritable Class PanelCombinationGenerator
         Cursor.Current = Cursors.WaitCursor
         GlobalSettings.UpdateErrorCode = 0
         On Error GoTo ErrorTrap
-        StringTables2.FileBuilder(VariableCount, WF)
+        StringTables2.LoadStringTable(VariableCount, WF)
         MaxFC = 12
         MaxJ = 0
         NRows = 0
@@ -158,7 +158,7 @@ Friend NotInheritable Class PanelCombinationGenerator
             n2 = n2 * LevC(i)
         Next i
         Cursor.Current = Cursors.Default
-        If GlobalSettings.CurrentProcDataStorage.IsEnabled(1) = True Then
+        If GlobalSettings.CurrentProcDataStorage.ItemIsActive(1) = True Then
             nc = 0
             For i = 1 To FacLet
                 nc = nc + 1

@@ -109,7 +109,7 @@ Namespace Reporting
             Next k
 
             PL.Meta.InitializeAxes(PL.PD.Orientation)
-            PL.PD.ResetData()
+            PL.PD.AllocateArrays()
 
             ' This must run before the data loop, which reads and rescales each row's ErrY and
             ' ErrX.
@@ -868,11 +868,11 @@ Namespace Reporting
                         ' squared replaces the group value. With OverrideLinReg 2, FBeta(0)
                         ' becomes the shared slope and FBeta(Grp) becomes the group's intercept.
                         If (PL.PlotSubType = _PlotSubType.ManyGroupsTrendLineANCOVA Or PL.PlotSubType = _PlotSubType.ManyGroupsTrendLineANCOVA2G) AndAlso SPIn.ScatterParms.GraphicsInitType <> 1 AndAlso SPIn.ScatterParms.OverrideLinReg >= 1 Then
-                            Accum(Grp).TabStopWidth = SPIn.ScatterParms.CF.R2
+                            Accum(Grp).TabStopWidth = SPIn.ScatterParms.CurveFit.R2
 
                             If SPIn.ScatterParms.OverrideLinReg = 2 Then
-                                Accum(Grp).PageHeight = SPIn.ScatterParms.CF.FBeta(0)
-                                Accum(Grp).PageWidth = SPIn.ScatterParms.CF.FBeta(Grp)
+                                Accum(Grp).PageHeight = SPIn.ScatterParms.CurveFit.FBeta(0)
+                                Accum(Grp).PageWidth = SPIn.ScatterParms.CurveFit.FBeta(Grp)
                             End If
                         End If
 
@@ -946,8 +946,8 @@ Namespace Reporting
                         If Worker.CancellationPending Then Return
                     End If
 
-                    PL.PD.N = NumPts
-                    PL.PD.LogScale(PL.PD.iX) = PL.Axis(2).Scale
+                    PL.PD.PointCount = NumPts
+                    PL.PD.LogScale(PL.PD.IndexX) = PL.Axis(2).Scale
                     PL.Axis(2).Ref.DataMax = MaxX
                     PL.Axis(2).Ref.DataMin = MinX
                     PL.Axis(3).Ref.DataMax = MaxX
@@ -1189,7 +1189,7 @@ Namespace Reporting
 
                     AxisScaling.SetAxisLines(PL)
 
-                    PL.PD.LogScale(PL.PD.iY) = PL.Axis(0).Scale
+                    PL.PD.LogScale(PL.PD.IndexY) = PL.Axis(0).Scale
 
                     ApplyAxisScale(PL.Axis(0), PL.Axis(1), MinY, MaxY, False)
 
@@ -1233,10 +1233,10 @@ Namespace Reporting
                     PL.Meta.Max(PL.Meta.YAxisIndex) = PL.Axis(0).Ref.Maximum
                     PL.Meta.Min(PL.Meta.YAxisIndex) = PL.Axis(0).Ref.Minimum
 
-                    AxisHelper.MeasureAxis(PL.Axis(0), Gr, 0.0)
-                    AxisHelper.MeasureAxis(PL.Axis(1), Gr, 0.0)
-                    AxisHelper.MeasureAxis(PL.Axis(3), Gr, 0.0)
-                    AxisHelper.MeasureAxis(PL.Axis(2), Gr, 0.0)
+                    ForestPlotRenderer.MeasureAxisLabels(PL.Axis(0), Gr, 0.0)
+                    ForestPlotRenderer.MeasureAxisLabels(PL.Axis(1), Gr, 0.0)
+                    ForestPlotRenderer.MeasureAxisLabels(PL.Axis(3), Gr, 0.0)
+                    ForestPlotRenderer.MeasureAxisLabels(PL.Axis(2), Gr, 0.0)
 
                     BuildExtraLines(PL.NumExtraLines, PL.ExtraLines, PL.ExtraLineAddEnds, PL.GridLine1(0), PL.GridLine2(0), PL.GridLine1(1), PL.GridLine2(1))
 
@@ -1500,7 +1500,7 @@ Namespace Reporting
                                     FillFormat.Transparency = PL.Line45FillTransparency
                                     FillFormat.TransparencyType = 0
 
-                                    AxisHelper.FillUnderCurve(CType(PL.Line45FillDirection, AxisSide), 2, StepX, StepY, FillFormat, PL.Meta, Gr)
+                                    AxisHelper.FillToAxis(CType(PL.Line45FillDirection, AxisSide), 2, StepX, StepY, FillFormat, PL.Meta, Gr)
 
                                     If Worker.CancellationPending Then Return
                                 End If
@@ -1888,7 +1888,7 @@ Namespace Reporting
                                             StepY(1) = Accum(Grp).PageWidth + Accum(Grp).PageHeight * StepX(1)
                                             StepY(2) = Accum(Grp).PageWidth + Accum(Grp).PageHeight * StepX(2)
 
-                                            AxisHelper.FillUnderCurve(CType(PL.RegFill.FillDirection, AxisSide), 2, StepX, StepY,
+                                            AxisHelper.FillToAxis(CType(PL.RegFill.FillDirection, AxisSide), 2, StepX, StepY,
                                                                       AxisHelper.SelectFillFormat(Grp, PL.RegFill, PL.RegLine.Line, PL.Symbols), PL.Meta, Gr)
                                         End If
                                     Next Grp
@@ -2069,7 +2069,7 @@ Namespace Reporting
                                 If PL.PolyFill.Active <> 0 Then
                                     With Curves.Runs(PL.Poly.ID)
                                         For Grp = 1 To .Level
-                                            AxisHelper.FillUnderCurve(CType(PL.PolyFill.FillDirection, AxisSide), .Entries(Grp).LineCount, .Entries(Grp).LineBaselines, .Entries(Grp).GlyphAdvances,
+                                            AxisHelper.FillToAxis(CType(PL.PolyFill.FillDirection, AxisSide), .Entries(Grp).LineCount, .Entries(Grp).LineBaselines, .Entries(Grp).GlyphAdvances,
                                                                       AxisHelper.SelectFillFormat(Grp, PL.PolyFill, PL.Poly.Line, PL.Symbols), PL.Meta, Gr)
                                         Next Grp
                                     End With
@@ -2092,7 +2092,7 @@ Namespace Reporting
                                 If PL.LoessFill.Active <> 0 Then
                                     With Curves.Runs(PL.Loess.ID)
                                         For Grp = 1 To .Level
-                                            AxisHelper.FillUnderCurve(CType(PL.LoessFill.FillDirection, AxisSide), .Entries(Grp).LineCount, .Entries(Grp).LineBaselines, .Entries(Grp).GlyphAdvances,
+                                            AxisHelper.FillToAxis(CType(PL.LoessFill.FillDirection, AxisSide), .Entries(Grp).LineCount, .Entries(Grp).LineBaselines, .Entries(Grp).GlyphAdvances,
                                                                       AxisHelper.SelectFillFormat(Grp, PL.LoessFill, PL.Loess.Line, PL.Symbols), PL.Meta, Gr)
                                         Next Grp
                                     End With
@@ -2115,7 +2115,7 @@ Namespace Reporting
                                 If PL.MedSmoothFill.Active <> 0 Then
                                     With Curves.Runs(PL.MedSmooth.ID)
                                         For Grp = 1 To .Level
-                                            AxisHelper.FillUnderCurve(CType(PL.MedSmoothFill.FillDirection, AxisSide), .Entries(Grp).LineCount, .Entries(Grp).LineBaselines, .Entries(Grp).GlyphAdvances,
+                                            AxisHelper.FillToAxis(CType(PL.MedSmoothFill.FillDirection, AxisSide), .Entries(Grp).LineCount, .Entries(Grp).LineBaselines, .Entries(Grp).GlyphAdvances,
                                                                       AxisHelper.SelectFillFormat(Grp, PL.MedSmoothFill, PL.MedSmooth.Line, PL.Symbols), PL.Meta, Gr)
                                         Next Grp
                                     End With
@@ -2138,7 +2138,7 @@ Namespace Reporting
                                 If PL.SplineFill.Active <> 0 Then
                                     With Curves.Runs(PL.Spline.ID)
                                         For Grp = 1 To .Level
-                                            AxisHelper.FillUnderCurve(CType(PL.SplineFill.FillDirection, AxisSide), .Entries(Grp).LineCount, .Entries(Grp).LineBaselines, .Entries(Grp).GlyphAdvances,
+                                            AxisHelper.FillToAxis(CType(PL.SplineFill.FillDirection, AxisSide), .Entries(Grp).LineCount, .Entries(Grp).LineBaselines, .Entries(Grp).GlyphAdvances,
                                                                       AxisHelper.SelectFillFormat(Grp, PL.SplineFill, PL.Spline.Line, PL.Symbols), PL.Meta, Gr)
                                         Next Grp
                                     End With
@@ -2210,7 +2210,7 @@ Namespace Reporting
                                                 Next k
 
                                                 If NumDum > 1 Then
-                                                    AxisHelper.FillUnderCurve(CType(PL.ConnFill.FillDirection, AxisSide), NumDum, XDum, YDum,
+                                                    AxisHelper.FillToAxis(CType(PL.ConnFill.FillDirection, AxisSide), NumDum, XDum, YDum,
                                                                               AxisHelper.SelectFillFormat(Grp, PL.ConnFill, PL.ConnLine.Line, PL.Symbols), PL.Meta, Gr)
                                                 End If
                                             Next Subj
@@ -2221,12 +2221,12 @@ Namespace Reporting
                                                 ' The BoxCox lambda fill always draws groups 1 and
                                                 ' 2.
                                                 For Grp = 1 To 2
-                                                    AxisHelper.FillUnderCurve(CType(PL.ConnFill.FillDirection, AxisSide), .Entries(Grp).LineCount, .Entries(Grp).LineBaselines, .Entries(Grp).GlyphAdvances,
+                                                    AxisHelper.FillToAxis(CType(PL.ConnFill.FillDirection, AxisSide), .Entries(Grp).LineCount, .Entries(Grp).LineBaselines, .Entries(Grp).GlyphAdvances,
                                                                               AxisHelper.SelectFillFormat(Grp, PL.ConnFill, PL.ConnLine.Line, PL.Symbols), PL.Meta, Gr)
                                                 Next Grp
                                             Else
                                                 For Grp = 1 To .Level
-                                                    AxisHelper.FillUnderCurve(CType(PL.ConnFill.FillDirection, AxisSide), .Entries(Grp).LineCount, .Entries(Grp).LineBaselines, .Entries(Grp).GlyphAdvances,
+                                                    AxisHelper.FillToAxis(CType(PL.ConnFill.FillDirection, AxisSide), .Entries(Grp).LineCount, .Entries(Grp).LineBaselines, .Entries(Grp).GlyphAdvances,
                                                                               AxisHelper.SelectFillFormat(Grp, PL.ConnFill, PL.ConnLine.Line, PL.Symbols), PL.Meta, Gr)
                                                 Next Grp
                                             End If

@@ -1047,8 +1047,8 @@ Namespace Reporting
         With Axis(AxisPos.Left)
           .Active = SwitchType.On
           .CrossesAxis = ""
-          .TickMajor.Initialize(SwitchType.On, 1, 6, 0, Color.Black)
-          .TickMinor.Initialize(SwitchType.Off, 1, 3, 0, Color.Black)
+          .TickMajor.ConfigureDefault(SwitchType.On, 1, 6, 0, Color.Black)
+          .TickMinor.ConfigureDefault(SwitchType.Off, 1, 3, 0, Color.Black)
           .Scale = 1
           .LogBaseId = 8
           .LogFormat = 0
@@ -1059,8 +1059,8 @@ Namespace Reporting
         With Axis(AxisPos.Right)
           .Active = SwitchType.Off
           .CrossesAxis = ""
-          .TickMajor.Initialize(SwitchType.Off, 1, 6, 0, Color.Black)
-          .TickMinor.Initialize(SwitchType.Off, 1, 3, 0, Color.Black)
+          .TickMajor.ConfigureDefault(SwitchType.Off, 1, 6, 0, Color.Black)
+          .TickMinor.ConfigureDefault(SwitchType.Off, 1, 3, 0, Color.Black)
           .Scale = 1
           .LogBaseId = 8
           .LogFormat = 0
@@ -1071,8 +1071,8 @@ Namespace Reporting
         With Axis(AxisPos.Bottom)
           .Active = SwitchType.Off
           .CrossesAxis = ""
-          .TickMajor.Initialize(SwitchType.Off, 1, 6, 0, Color.Black)
-          .TickMinor.Initialize(SwitchType.Off, 1, 3, 0, Color.Black)
+          .TickMajor.ConfigureDefault(SwitchType.Off, 1, 6, 0, Color.Black)
+          .TickMinor.ConfigureDefault(SwitchType.Off, 1, 3, 0, Color.Black)
           .Scale = 0
           .LogBaseId = 8
           .LogFormat = 0
@@ -1083,8 +1083,8 @@ Namespace Reporting
         With Axis(AxisPos.Top)
           .Active = SwitchType.On
           .CrossesAxis = ""
-          .TickMajor.Initialize(SwitchType.On, 1, 6, 0, Color.Black)
-          .TickMinor.Initialize(SwitchType.Off, 1, 3, 0, Color.Black)
+          .TickMajor.ConfigureDefault(SwitchType.On, 1, 6, 0, Color.Black)
+          .TickMinor.ConfigureDefault(SwitchType.Off, 1, 3, 0, Color.Black)
           .Scale = 0
           .LogBaseId = 8
           .LogFormat = 0
@@ -1130,7 +1130,7 @@ Namespace Reporting
           .Ref.Label.InitNormalText10(1, "")
           .Ref.Label.ApplyLayoutPreset(3)
           .Ref.Label.ApplyLayoutPreset(4)
-          .Ref.Format.Initialize(0)
+          .Ref.Format.SetDefaults(0)
           .Ref.Characters = 8
           .Ref.NumRefs = 0
           ' NumRefs = 0 still allocates one slot, index 0, which the next lines clear.
@@ -1168,7 +1168,7 @@ Namespace Reporting
           .Ref.Label.InitNormalText10(1, "")
           .Ref.Label.ApplyLayoutPreset(4)
           .Ref.Label.ApplyLayoutPreset(3)
-          .Ref.Format.Initialize(0)
+          .Ref.Format.SetDefaults(0)
           .Ref.Characters = 8
           .Ref.NumRefs = 0
           ReDim .Ref.RefValue(.Ref.NumRefs)
@@ -1284,7 +1284,7 @@ Namespace Reporting
             Order(iLine) = CInt(NumberParser2.ParseNumericText(sRead(j)))
           Next iLine
           j += 1
-          PlotData.LoadFromString(sRead(j))
+          PlotData.Parse(sRead(j))
           j += 1
           ExtraSymbols.Deserialize(sRead(j))
           j += 1
@@ -1362,7 +1362,7 @@ Namespace Reporting
         s = s & del & GridLine2(0).Serialize
         s = s & del & GridLine2(1).Serialize
         s = s & del & Labs.SerializeFourTitles
-        s = s & del & Legend.Serialize
+        s = s & del & Legend.ToFingerprint
         s = s & del & LegendBP.Serialize
         s = s & del & Meta.Serialize
         ' Writes NumOrder + 1 values, so Order must have at least that many entries.
@@ -1791,7 +1791,7 @@ Namespace Reporting
           .TitleOrientation = 0
           .ShowLabels = SwitchType.On
           .Label.InitPlainText8(1, "")
-          .LabelFormat.Initialize(0)
+          .LabelFormat.SetDefaults(0)
           .LabelLocation = 0
           .LabelType = 0
           .LabelNumber = 5
@@ -2036,8 +2036,8 @@ Namespace Reporting
         With Axis(AxisPos.Left)
           .Active = SwitchType.On
           .CrossesAxis = ""
-          .TickMajor.Initialize(SwitchType.Off, 1, 6, 0, Color.Black)
-          .TickMinor.Initialize(SwitchType.Off, 1, 3, 0, Color.Black)
+          .TickMajor.ConfigureDefault(SwitchType.Off, 1, 6, 0, Color.Black)
+          .TickMinor.ConfigureDefault(SwitchType.Off, 1, 3, 0, Color.Black)
           .Scale = 1
           .LogBaseId = 8
           .LogFormat = 0
@@ -2048,8 +2048,8 @@ Namespace Reporting
         With Axis(AxisPos.Right)
           .Active = SwitchType.On
           .CrossesAxis = ""
-          .TickMajor.Initialize(SwitchType.Off, 1, 6, 0, Color.Black)
-          .TickMinor.Initialize(SwitchType.Off, 1, 3, 0, Color.Black)
+          .TickMajor.ConfigureDefault(SwitchType.Off, 1, 6, 0, Color.Black)
+          .TickMinor.ConfigureDefault(SwitchType.Off, 1, 3, 0, Color.Black)
           .Scale = 1
           .LogBaseId = 8
           .LogFormat = 0
@@ -2060,8 +2060,8 @@ Namespace Reporting
         With Axis(AxisPos.Bottom)
           .Active = SwitchType.On
           .CrossesAxis = ""
-          .TickMajor.Initialize(SwitchType.Off, 1, 6, 0, Color.Black)
-          .TickMinor.Initialize(SwitchType.Off, 1, 3, 0, Color.Black)
+          .TickMajor.ConfigureDefault(SwitchType.Off, 1, 6, 0, Color.Black)
+          .TickMinor.ConfigureDefault(SwitchType.Off, 1, 3, 0, Color.Black)
           .Scale = 1
           .LogBaseId = 8
           .LogFormat = 0
@@ -2072,8 +2072,8 @@ Namespace Reporting
         With Axis(AxisPos.Top)
           .Active = SwitchType.On
           .CrossesAxis = ""
-          .TickMajor.Initialize(SwitchType.Off, 1, 6, 0, Color.Black)
-          .TickMinor.Initialize(SwitchType.Off, 1, 3, 0, Color.Black)
+          .TickMajor.ConfigureDefault(SwitchType.Off, 1, 6, 0, Color.Black)
+          .TickMinor.ConfigureDefault(SwitchType.Off, 1, 3, 0, Color.Black)
           .Scale = 1
           .LogBaseId = 8
           .LogFormat = 0
@@ -2128,7 +2128,7 @@ Namespace Reporting
           .Ref.Label.InitPlainText8(1, "")
           .Ref.Label.ApplyLayoutPreset(3)
           .Ref.Label.ApplyLayoutPreset(4)
-          .Ref.Format.Initialize(0)
+          .Ref.Format.SetDefaults(0)
           .Ref.Characters = 8
           .Ref.NumRefs = 0
           ReDim .Ref.RefValue(.Ref.NumRefs)
@@ -2175,7 +2175,7 @@ Namespace Reporting
           .Ref.Label.HortAlign(1) = 0
           .Ref.Label.Rotation(0) = 90
           .Ref.Label.Rotation(1) = 90
-          .Ref.Format.Initialize(0)
+          .Ref.Format.SetDefaults(0)
           .Ref.Characters = 8
           .Ref.NumRefs = 0
           ReDim .Ref.RefValue(.Ref.NumRefs)
@@ -2360,7 +2360,7 @@ Namespace Reporting
             Order(iLine) = CInt(NumberParser2.ParseNumericText(sRead(j)))
           Next iLine
           j += 1
-          PlotData.LoadFromString(sRead(j))
+          PlotData.Parse(sRead(j))
           j += 1
           ExtraSymbols.Deserialize(sRead(j))
           j += 1
@@ -2505,7 +2505,7 @@ Namespace Reporting
         s = s & del & GridLine2(0).Serialize
         s = s & del & GridLine2(1).Serialize
         s = s & del & Labs.SerializeFourTitles
-        s = s & del & Legend.Serialize
+        s = s & del & Legend.ToFingerprint
         s = s & del & LegendBP.Serialize
         s = s & del & Meta.Serialize
         For ii As Integer = 0 To NumOrder

@@ -14,7 +14,7 @@ Namespace Reporting
             plot.CurveFitFlag = 2
             plotIn.SPL.CurveFitFlag = 2
             plot.Meta.InitializeAxes(plot.PlotData.Orientation)
-            plot.PlotData.Initialize()
+            plot.PlotData.AllocateArrays()
             plot.PlotSubType = CType(plotIn.SPL.PlotSubType, ZENDEZO.Enums._PlotSubType)
             plotIn.SPL.ShowAlpha = 1
             ' ShowAlpha was set to 1 just above, so Case 1 runs. AlphaFlag 0 makes each overlay
@@ -32,8 +32,8 @@ Namespace Reporting
             ' depend on DiffMean, DiffSD and LmtMultiplier, so those are set first. This gives 1 −
             ' 2·20 = −39 and 1 + 2·20 = 41, each with a ±5 band (LowLimit −44 to −34, UpLimit 36
             ' to 46, DiffMean −4 to 6).
-            If plotIn.SPL.Agr.DataFlag = 0 Then
-                With plotIn.SPL.Agr
+            If plotIn.SPL.Agreement.DataFlag = 0 Then
+                With plotIn.SPL.Agreement
                     .DiffMean = 1.0
                     .DiffSD = 20.0
                     .DiffMeanLCL = .DiffMean - 5.0
@@ -570,8 +570,8 @@ Namespace Reporting
                         Next
                         If worker.CancellationPending Then Exit Sub
                     End If
-                    plot.PlotData.N = pointCount
-                    plot.PlotData.LogScale(plot.PlotData.iX) = plot.Axis(2).Scale
+                    plot.PlotData.PointCount = pointCount
+                    plot.PlotData.LogScale(plot.PlotData.IndexX) = plot.Axis(2).Scale
                     ' The X range is fixed here. This comes after the ellipse has widened xMin and
                     ' xMax and before every other overlay. The later overlays sample X across
                     ' Axis(2).Ref.Minimum to Maximum, and they only widen yMin and yMax.
@@ -779,7 +779,7 @@ Namespace Reporting
                     plot.Axis(0).Ref.DataMax = yMax : plot.Axis(0).Ref.DataMin = yMin
                     plot.Axis(1).Ref.DataMax = yMax : plot.Axis(1).Ref.DataMin = yMin
                     AxisScaling.SetAxisLines(plot)
-                    plot.PlotData.LogScale(plot.PlotData.iY) = plot.Axis(0).Scale
+                    plot.PlotData.LogScale(plot.PlotData.IndexY) = plot.Axis(0).Scale
                     PlotFormFactory.ApplyAxisScale(plot.Axis(0), plot.Axis(1), yMin, yMax, False)
                     If worker.CancellationPending Then Exit Sub
 
@@ -810,10 +810,10 @@ Namespace Reporting
                     PlotRenderer3.ComputeAxisRange(plot.Axis(0)) : PlotRenderer3.ComputeAxisRange(plot.Axis(1))
                     ' Meta keeps the Y limits the same way.
                     plot.Meta.Max(plot.Meta.YAxisIndex) = plot.Axis(0).Ref.Maximum : plot.Meta.Min(plot.Meta.YAxisIndex) = plot.Axis(0).Ref.Minimum
-                    AxisHelper.TickCalc(plot.Axis(0), gr, 0.0)
-                    AxisHelper.TickCalc(plot.Axis(1), gr, 0.0)
-                    AxisHelper.TickCalc(plot.Axis(3), gr, 0.0)
-                    AxisHelper.TickCalc(plot.Axis(2), gr, 0.0)
+                    ForestPlotRenderer.MeasureAxisLabels(plot.Axis(0), gr, 0.0)
+                    ForestPlotRenderer.MeasureAxisLabels(plot.Axis(1), gr, 0.0)
+                    ForestPlotRenderer.MeasureAxisLabels(plot.Axis(3), gr, 0.0)
+                    ForestPlotRenderer.MeasureAxisLabels(plot.Axis(2), gr, 0.0)
                     PlotFormFactory.BuildExtraLines(plot.NumExtraLines, plot.ExtraLines, plot.ExtraLineAddEnds, plot.GridLine1(0), plot.GridLine2(0), plot.GridLine1(1), plot.GridLine2(1))
                     'Set up the Legend
                     showLineLegend = False
@@ -946,7 +946,7 @@ Namespace Reporting
                                 lineY(1) = lineX(1) : lineY(2) = lineX(2)
                                 fillFormat.Fill = CType(plot.Line45Fill.Clone(), LegendStructures.FillStructure) : fillFormat.FillType = 0
                                 fillFormat.Transparency = plot.Line45FillTransparency : fillFormat.TransparencyType = 0
-                                AxisHelper.FillLine(CType(plot.Line45FillDirection, ZENDEZO.Enums.AxisSide), 2, lineX, lineY, fillFormat, plot.Meta, gr)
+                                AxisHelper.FillToAxis(CType(plot.Line45FillDirection, ZENDEZO.Enums.AxisSide), 2, lineX, lineY, fillFormat, plot.Meta, gr)
                                 If worker.CancellationPending Then Exit Sub
                             Case 21
                                 If plot.Line45.Active = 0 Then Continue For
@@ -1116,7 +1116,7 @@ Namespace Reporting
                                         ' the line runs from 2 to 7. Only groups with at least two
                                         ' points are filled.
                                         lineY(1) = groupStats(k).PageWidth + groupStats(k).PageHeight * lineX(1) : lineY(2) = groupStats(k).PageWidth + groupStats(k).PageHeight * lineX(2)
-                                        AxisHelper.FillLine(CType(plot.RegFill.FillDirection, ZENDEZO.Enums.AxisSide), 2, lineX, lineY, AxisHelper.SelectFillFormat(k, plot.RegFill, plot.RegLine.Line, plot.Symbols), plot.Meta, gr)
+                                        AxisHelper.FillToAxis(CType(plot.RegFill.FillDirection, ZENDEZO.Enums.AxisSide), 2, lineX, lineY, AxisHelper.SelectFillFormat(k, plot.RegFill, plot.RegLine.Line, plot.Symbols), plot.Meta, gr)
                                     End If
                                 Next
                                 If worker.CancellationPending Then Exit Sub
@@ -1129,7 +1129,7 @@ Namespace Reporting
                                         ' The Deming fill uses the Deming intercept and slope in
                                         ' the same way.
                                         lineY(1) = groupStats(k).ParagraphSpacing + groupStats(k).IndentWidth * lineX(1) : lineY(2) = groupStats(k).ParagraphSpacing + groupStats(k).IndentWidth * lineX(2)
-                                        AxisHelper.FillLine(CType(plot.DemingRegFill.FillDirection, ZENDEZO.Enums.AxisSide), 2, lineX, lineY, AxisHelper.SelectFillFormat(k, plot.DemingRegFill, plot.DemingRegLine.Line, plot.Symbols), plot.Meta, gr)
+                                        AxisHelper.FillToAxis(CType(plot.DemingRegFill.FillDirection, ZENDEZO.Enums.AxisSide), 2, lineX, lineY, AxisHelper.SelectFillFormat(k, plot.DemingRegFill, plot.DemingRegLine.Line, plot.Symbols), plot.Meta, gr)
                                     End If
                                 Next
                                 If worker.CancellationPending Then Exit Sub
@@ -1283,7 +1283,7 @@ Namespace Reporting
                                 If plot.PolyFill.Active = 0 Then Continue For
                                 With curves.Runs(plot.Poly.ID)
                                     For k As Integer = 1 To .Level
-                                        AxisHelper.FillLine(CType(plot.PolyFill.FillDirection, ZENDEZO.Enums.AxisSide), .Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances, AxisHelper.SelectFillFormat(k, plot.PolyFill, plot.Poly.Line, plot.Symbols), plot.Meta, gr)
+                                        AxisHelper.FillToAxis(CType(plot.PolyFill.FillDirection, ZENDEZO.Enums.AxisSide), .Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances, AxisHelper.SelectFillFormat(k, plot.PolyFill, plot.Poly.Line, plot.Symbols), plot.Meta, gr)
                                     Next
                                 End With
                                 If worker.CancellationPending Then Exit Sub
@@ -1299,7 +1299,7 @@ Namespace Reporting
                                 If plot.LoessFill.Active = 0 Then Continue For
                                 With curves.Runs(plot.Loess.ID)
                                     For k As Integer = 1 To .Level
-                                        AxisHelper.FillLine(CType(plot.LoessFill.FillDirection, ZENDEZO.Enums.AxisSide), .Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances, AxisHelper.SelectFillFormat(k, plot.LoessFill, plot.Loess.Line, plot.Symbols), plot.Meta, gr)
+                                        AxisHelper.FillToAxis(CType(plot.LoessFill.FillDirection, ZENDEZO.Enums.AxisSide), .Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances, AxisHelper.SelectFillFormat(k, plot.LoessFill, plot.Loess.Line, plot.Symbols), plot.Meta, gr)
                                     Next
                                 End With
                                 If worker.CancellationPending Then Exit Sub
@@ -1315,7 +1315,7 @@ Namespace Reporting
                                 If plot.MedSmoothFill.Active = 0 Then Continue For
                                 With curves.Runs(plot.MedSmooth.ID)
                                     For k As Integer = 1 To .Level
-                                        AxisHelper.FillLine(CType(plot.MedSmoothFill.FillDirection, ZENDEZO.Enums.AxisSide), .Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances, AxisHelper.SelectFillFormat(k, plot.MedSmoothFill, plot.MedSmooth.Line, plot.Symbols), plot.Meta, gr)
+                                        AxisHelper.FillToAxis(CType(plot.MedSmoothFill.FillDirection, ZENDEZO.Enums.AxisSide), .Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances, AxisHelper.SelectFillFormat(k, plot.MedSmoothFill, plot.MedSmooth.Line, plot.Symbols), plot.Meta, gr)
                                     Next
                                 End With
                                 If worker.CancellationPending Then Exit Sub
@@ -1331,7 +1331,7 @@ Namespace Reporting
                                 If plot.SplineFill.Active = 0 Then Continue For
                                 With curves.Runs(plot.Spline.ID)
                                     For k As Integer = 1 To .Level
-                                        AxisHelper.FillLine(CType(plot.SplineFill.FillDirection, ZENDEZO.Enums.AxisSide), .Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances, AxisHelper.SelectFillFormat(k, plot.SplineFill, plot.Spline.Line, plot.Symbols), plot.Meta, gr)
+                                        AxisHelper.FillToAxis(CType(plot.SplineFill.FillDirection, ZENDEZO.Enums.AxisSide), .Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances, AxisHelper.SelectFillFormat(k, plot.SplineFill, plot.Spline.Line, plot.Symbols), plot.Meta, gr)
                                     Next
                                 End With
                                 If worker.CancellationPending Then Exit Sub
@@ -1381,14 +1381,14 @@ Namespace Reporting
                                                 End With
                                             Next
                                             If subjectPoints > 1 Then
-                                                AxisHelper.FillLine(CType(plot.ConnFill.FillDirection, ZENDEZO.Enums.AxisSide), subjectPoints, subjectX, subjectY, AxisHelper.SelectFillFormat(k, plot.ConnFill, plot.ConnLine.Line, plot.Symbols), plot.Meta, gr)
+                                                AxisHelper.FillToAxis(CType(plot.ConnFill.FillDirection, ZENDEZO.Enums.AxisSide), subjectPoints, subjectX, subjectY, AxisHelper.SelectFillFormat(k, plot.ConnFill, plot.ConnLine.Line, plot.Symbols), plot.Meta, gr)
                                             End If
                                         Next
                                     Next
                                 Else
                                     With curves.Runs(plot.ConnLine.ID)
                                         For k As Integer = 1 To .Level
-                                            AxisHelper.FillLine(CType(plot.ConnFill.FillDirection, ZENDEZO.Enums.AxisSide), .Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances, AxisHelper.SelectFillFormat(k, plot.ConnFill, plot.ConnLine.Line, plot.Symbols), plot.Meta, gr)
+                                            AxisHelper.FillToAxis(CType(plot.ConnFill.FillDirection, ZENDEZO.Enums.AxisSide), .Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances, AxisHelper.SelectFillFormat(k, plot.ConnFill, plot.ConnLine.Line, plot.Symbols), plot.Meta, gr)
                                         Next
                                     End With
                                 End If

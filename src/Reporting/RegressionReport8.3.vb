@@ -254,7 +254,7 @@ Partial Friend NotInheritable Class RegressionReport8
 
 				For ms3 = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
 
-					If GlobalSettings.CurrentProcDataStorage.IsEnabled(ms3) Then
+					If GlobalSettings.CurrentProcDataStorage.ItemIsActive(ms3) Then
 
 						Select Case ms3
 							Case 1
@@ -358,18 +358,18 @@ Partial Friend NotInheritable Class RegressionReport8
 		' holds XXI and item 18 holds XXI times MSE, with Ms14 as row and ms13 - 1 as column.
 		If GlobalSettings.CurrentProcDataStorage.Active Then
 
-			If GlobalSettings.CurrentProcDataStorage.IsEnabled(17) Or GlobalSettings.CurrentProcDataStorage.IsEnabled(18) Then
+			If GlobalSettings.CurrentProcDataStorage.ItemIsActive(17) Or GlobalSettings.CurrentProcDataStorage.ItemIsActive(18) Then
 
 				' Get covariance matrix or estimate matrix
 				Call RegressionCalculations.BuildXxInverse(MyModel)
 
-				If GlobalSettings.CurrentProcDataStorage.IsEnabled(17) Then
+				If GlobalSettings.CurrentProcDataStorage.ItemIsActive(17) Then
 
 					For ms13 = 1 To MyModel.NAX + Math.Abs(MyModel.Mdl.Intercept)
 
 						For Ms14 = 1 To MyModel.NAX + Math.Abs(MyModel.Mdl.Intercept)
 
-							ProcDataHelpers.StoreDouble(MyModel.Mat.XXI(ms13, Ms14), Ms14, 17, ms13 - 1)
+							ProcDataHelpers.StoreDouble(MyModel.Mat.PredictorInverse(ms13, Ms14), Ms14, 17, ms13 - 1)
 
 						Next
 
@@ -377,7 +377,7 @@ Partial Friend NotInheritable Class RegressionReport8
 
 				End If
 
-				If GlobalSettings.CurrentProcDataStorage.IsEnabled(18) Then
+				If GlobalSettings.CurrentProcDataStorage.ItemIsActive(18) Then
 
 					For ms13 = 1 To MyModel.NAX + Math.Abs(MyModel.Mdl.Intercept)
 
@@ -385,7 +385,7 @@ Partial Friend NotInheritable Class RegressionReport8
 
 							If MyModel.MSE >= 0.0# Then
 
-								ProcDataHelpers.StoreDouble(MyModel.Mat.XXI(ms13, Ms14) * MyModel.MSE, Ms14, 18, ms13 - 1)
+								ProcDataHelpers.StoreDouble(MyModel.Mat.PredictorInverse(ms13, Ms14) * MyModel.MSE, Ms14, 18, ms13 - 1)
 
 							Else
 

@@ -163,11 +163,11 @@ Partial Friend NotInheritable Class RegressionReport8
     AutoReportModule.AppendValues(StringTable.ReadString(1161105), 0, Z, TmpMR.Dbl, ZP, TmpMR.Dbl, Choose(ZP1, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, Ft, "", 0)
 
     'D'Agostino Skewness Test with 1 df
-    FormatTestResult(TmpMR.Ntd.Sb1z, TmpMR.Ntd.Sb1Prob, Z, ZP, TmpMR.AlphaAssumptions, ZP1, TmpMR.Fmt(12), TmpMR.Fmt(8))
+    FormatTestResult(TmpMR.Ntd.SkewnessB1Z, TmpMR.Ntd.Sb1Prob, Z, ZP, TmpMR.AlphaAssumptions, ZP1, TmpMR.Fmt(12), TmpMR.Fmt(8))
     AutoReportModule.AppendValues(StringTable.ReadString(918355), 0, Z, TmpMR.Dbl, ZP, TmpMR.Dbl, Choose(ZP1, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, Ft, "", 0)
 
     'D'Agostino Kurtosis Test with 1 df
-    FormatTestResult(TmpMR.Ntd.B2z, TmpMR.Ntd.B2prob, Z, ZP, TmpMR.AlphaAssumptions, ZP1, TmpMR.Fmt(12), TmpMR.Fmt(8))
+    FormatTestResult(TmpMR.Ntd.KurtosisB2Z, TmpMR.Ntd.B2prob, Z, ZP, TmpMR.AlphaAssumptions, ZP1, TmpMR.Fmt(12), TmpMR.Fmt(8))
     AutoReportModule.AppendValues(StringTable.ReadString(918394), 0, Z, TmpMR.Dbl, ZP, TmpMR.Dbl, Choose(ZP1, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, Ft, "", 0)
 
     'Omnibus K Square Test with 2 df
@@ -223,8 +223,8 @@ Partial Friend NotInheritable Class RegressionReport8
       C = TmpMR.IC(I, I)
       ' The standard deviation is Sqrt(AX / (N - 1)). With AX = 18 and N = 10 it is Sqrt(2) =
       ' 1.414. A non-positive AX or N of 1 or less gets the -1.7E+308 marker instead.
-      If TmpMR.Mat.AX(R, C) > 0 And TmpMR.N > 1 Then
-        Z(4) = ListSamples.FormatNumberValue(Math.Sqrt(Math.Abs(TmpMR.Mat.AX(R, C) / (TmpMR.N - 1))), TmpMR.Fmt(9))
+      If TmpMR.Mat.ScaledMatrix(R, C) > 0 And TmpMR.N > 1 Then
+        Z(4) = ListSamples.FormatNumberValue(Math.Sqrt(Math.Abs(TmpMR.Mat.ScaledMatrix(R, C) / (TmpMR.N - 1))), TmpMR.Fmt(9))
       Else
         Z(4) = -1.7E+308
       End If

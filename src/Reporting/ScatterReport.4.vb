@@ -40,16 +40,16 @@ Partial Friend NotInheritable Class ScatterReport
         'YVar
         sp.Labels.YVar = "Y Variable"
         'Axes
-        sp.Labels.X = sp.Labels.XVar
-        sp.Labels.Y = sp.Labels.YVar
+        sp.Labels.LabelX = sp.Labels.XVar
+        sp.Labels.LabelY = sp.Labels.YVar
         'Title
-        sp.Labels.T = "Scatter Plot of " & VariableNames(VariableCount)
+        sp.Labels.LabelT = "Scatter Plot of " & VariableNames(VariableCount)
         'Groups
-        sp.Labels.G = "Group"
-        sp.Labels.T1 = ""
-        sp.Labels.T2 = ""
+        sp.Labels.GroupLabel = "Group"
+        sp.Labels.TextLabel1 = ""
+        sp.Labels.TextLabel2 = ""
 
-        sp.Labels.InitArrays(0, 0, 0)
+        sp.Labels.LoadVariableInfo(0, 0, 0)
 
         Dim pArray() As LegendStructures.PlotArrayType
         ' Rows are filled from index 1 and index 0 stays unused. With PointCount 3 and SampleTotal
@@ -127,16 +127,16 @@ Partial Friend NotInheritable Class ScatterReport
         'YVar
         sp.Labels.YVar = VariableNames(VariableCount)
         'Axes
-        sp.Labels.X = sp.Labels.XVar
-        sp.Labels.Y = sp.Labels.YVar
+        sp.Labels.LabelX = sp.Labels.XVar
+        sp.Labels.LabelY = sp.Labels.YVar
         'Title
-        sp.Labels.T = "Scatter Plot of Means for " & sp.Labels.YVar
+        sp.Labels.LabelT = "Scatter Plot of Means for " & sp.Labels.YVar
         'Groups
-        sp.Labels.G = "Group"
-        sp.Labels.T1 = ""
-        sp.Labels.T2 = ""
+        sp.Labels.GroupLabel = "Group"
+        sp.Labels.TextLabel1 = ""
+        sp.Labels.TextLabel2 = ""
 
-        sp.Labels.InitArrays(0, 0, 0)
+        sp.Labels.LoadVariableInfo(0, 0, 0)
 
         Dim pArray() As LegendStructures.PlotArrayType
         ReDim pArray(sp.NumRows)
@@ -249,8 +249,8 @@ Partial Friend NotInheritable Class ScatterReport
         ' MaxIterations -1 marks a failed check and 0 a pass. It is reset first so an earlier
         ' failure does not carry over.
         MaxIterations = 0
-        YAxisTitle = StringTable.GetString(193410)
-        XAxisTitle = StringTable.GetString(193410)
+        YAxisTitle = StringTable.ReadString(193410)
+        XAxisTitle = StringTable.ReadString(193410)
 
         'Find the variable numbers associated with the names from the names file.
         GroupIndices = New Integer(VariableCount) {}
@@ -284,9 +284,9 @@ Partial Friend NotInheritable Class ScatterReport
                 ' strings, and the reason text.
                 Dim ar(4) As String
                 ar(0) = Messages(5)
-                ar(1) = StringTable.GetString(50523)
+                ar(1) = StringTable.ReadString(50523)
                 ar(2) = CStr(ExtraIndex)
-                ar(3) = StringTable.GetString(50523)
+                ar(3) = StringTable.ReadString(50523)
                 ar(4) = Messages(14)
                 MsgBox(String.Concat(ar))
                 MaxIterations = -1
@@ -305,9 +305,9 @@ Partial Friend NotInheritable Class ScatterReport
             If SelectedIndices(LoopIndex) = 0 Then
                 Dim ar(4) As String
                 ar(0) = Messages(5)
-                ar(1) = StringTable.GetString(50523)
+                ar(1) = StringTable.ReadString(50523)
                 ar(2) = CStr(ExtraIndex)
-                ar(3) = StringTable.GetString(50523)
+                ar(3) = StringTable.ReadString(50523)
                 ar(4) = Messages(14)
                 MsgBox(String.Concat(ar))
                 MaxIterations = -1
@@ -326,9 +326,9 @@ Partial Friend NotInheritable Class ScatterReport
             If ResultMatrix(HeaderRows, ColumnTotal) < GlobalSettings.ChartScale Then
                 Dim ar(4) As String
                 ar(0) = Messages(5)
-                ar(1) = StringTable.GetString(50523)
+                ar(1) = StringTable.ReadString(50523)
                 ar(2) = CStr(FactorsB(LoopIndex).Var.VarNo)
-                ar(3) = StringTable.GetString(50523)
+                ar(3) = StringTable.ReadString(50523)
                 ar(4) = Messages(8)
                 MsgBox(String.Concat(ar))
                 MaxIterations = -1

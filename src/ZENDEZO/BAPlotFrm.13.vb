@@ -20,7 +20,7 @@ Partial Public NotInheritable Class BAPlotFrm
 
 		' The checked state is written into Show first. The other controls are then filled from
 		' the stored label.
-		With _plot.Legend.GLab(SfIndex)
+		With _plot.Legend.GroupLabels(SfIndex)
 			If badState = False Then
 				.Show = 0
 				Panel17.Enabled = False
@@ -94,10 +94,10 @@ Partial Public NotInheritable Class BAPlotFrm
 				GetPanel33.Enabled = True
 			End If
 
-			TextBox4.Text = .X1
-			TextBox23.Text = .X2
-			TextBox3.Text = .Y1
-			TextBox13.Text = .Y2
+			TextBox4.Text = .X12
+			TextBox23.Text = .X22
+			TextBox3.Text = .Y12
+			TextBox13.Text = .Y22
 
 			Call PlotRenderer3.DrawLinePreview(0, SplitButton12, .Line)
 		End With
@@ -167,7 +167,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		If sf > 0 Then
 			Call ChartHelpers.FillComboFromDelimited(ComboBox4, txtlist(sf - 1))
 
-			With _plot.Legend.TLab(sf)
+			With _plot.Legend.TextLabels(sf)
 				If badState = False Then
 					.Show = 0
 					Panel16.Enabled = False
@@ -256,7 +256,7 @@ Partial Public NotInheritable Class BAPlotFrm
 
 		' Only indices from 1 to NumVLab are loaded. An unmapped entry of 0 is ignored.
 		If SfIndexV <= _plot.Legend.NumVLab And SfIndexV > 0 Then
-			With _plot.Legend.VLab(SfIndexV)
+			With _plot.Legend.ValueLabels2(SfIndexV)
 				' The panel follows the stored Show value rather than the item's checked state.
 				If .Show = 0 Then
 					GetPanel32.Enabled = False
@@ -325,7 +325,7 @@ Partial Public NotInheritable Class BAPlotFrm
 
 		' Only indices from 1 to NumSLab are loaded.
 		If SfIndexS <= _plot.Legend.NumSLab And SfIndexS > 0 Then
-			With _plot.Legend.SLab(SfIndexS)
+			With _plot.Legend.SymbolLabels(SfIndexS)
 				If badState = False Then
 					.Show = 0
 					GetPanel114.Enabled = False
@@ -425,7 +425,7 @@ Partial Public NotInheritable Class BAPlotFrm
 				If Me.WindowState <> FormWindowState.Minimized Then
 					' The image is loaded only for a render that was not cancelled, on an
 					' initialized form that is not minimized.
-					Call ChartHelpers.LoadImageFile(_plotInType.SPL.MetaFileName, PictureBox78)
+					Call ChartHelpers.LoadImageFile(_plotInType.SpInParms.MetaFileName, PictureBox78)
 				End If
 			End If
 			' Counts only renders that were not cancelled.
@@ -437,8 +437,8 @@ Partial Public NotInheritable Class BAPlotFrm
 		If _settingE = 1 Then Call StartBackgroundRender()
 		If _plotEnabled Then
 			' Runs after the image load above, so the metafile is read before it is removed.
-			If PathHelper.IsEmptyName(_plotInType.SPL.MetaFileName) <> 0 Then
-				Call PathHelper.DelTree(_plotInType.SPL.MetaFileName)
+			If PathHelper.IsEmptyName(_plotInType.SpInParms.MetaFileName) <> 0 Then
+				Call PathHelper.DelTree(_plotInType.SpInParms.MetaFileName)
 			End If
 		End If
 	End Sub

@@ -96,46 +96,46 @@ Partial Public NotInheritable Class BAPlotFrm
                 _plot.Legend.ShiftH = Convert.ToInt32(SpinBoxFourth.Value)
             ElseIf Items = SpinBox12.Name Then
                 ' Index 0 gets its own box. Per-item entries are reached through _intArrayB below.
-                _plot.Legend.SLab(0).SymbolSize = Convert.ToInt32(SpinBox12.Value)
+                _plot.Legend.SymbolLabels(0).SymbolSize = Convert.ToInt32(SpinBox12.Value)
             ElseIf Items = GetSpinBox11().Name Then
                 ' _intArrayB maps the list position, shifted by one, to the SLab index, so list
                 ' order need not match SLab order.
-                _plot.Legend.SLab(_intArrayB(GetCheckedListBox2().SelectedIndex + 1)).SymbolSize = Convert.ToInt32(GetSpinBox11().Value)
+                _plot.Legend.SymbolLabels(_intArrayB(GetCheckedListBox2().SelectedIndex + 1)).SymbolSize = Convert.ToInt32(GetSpinBox11().Value)
             ElseIf Items = SpinBox1.Name Then
-                _plot.Legend.GLab(0).SymbolSize = Convert.ToInt32(SpinBox1.Value)
+                _plot.Legend.GroupLabels(0).SymbolSize = Convert.ToInt32(SpinBox1.Value)
             ElseIf Items = MarginSpinBox.Name Then
                 Dim g As Integer
                 ' GroupOrder maps the displayed group position to its GLab index.
                 g = _plot.Legend.GroupOrder(GetCheckedListBox4().SelectedIndex + 1)
-                _plot.Legend.GLab(g).SymbolSize = Convert.ToInt32(MarginSpinBox.Value)
+                _plot.Legend.GroupLabels(g).SymbolSize = Convert.ToInt32(MarginSpinBox.Value)
             ElseIf Items = SpinBox1.Name Then
                 Dim i As Integer
                 i = _plot.Legend.GroupOrder(GetCheckedListBox4().SelectedIndex + 1)
-                _plot.Legend.GLab(i).VerticalSpace = Convert.ToInt32(SpinBox1.Value)
+                _plot.Legend.GroupLabels(i).VerticalSpace = Convert.ToInt32(SpinBox1.Value)
             ElseIf Items = SpinBox23.Name Then
                 ' _intArrayA and _intArrayC map list positions for TLab and VLab in the same way
                 ' as _intArrayB does for SLab.
-                _plot.Legend.TLab(_intArrayA(GetCheckedListBox1().SelectedIndex + 1)).VerticalSpace = Convert.ToInt32(SpinBox23.Value)
+                _plot.Legend.TextLabels(_intArrayA(GetCheckedListBox1().SelectedIndex + 1)).VerticalSpace = Convert.ToInt32(SpinBox23.Value)
             ElseIf Items = SpinBox34.Name Then
-                _plot.Legend.VLab(_intArrayC(GetCheckedListBox3().SelectedIndex + 1)).VerticalSpace = Convert.ToInt32(SpinBox34.Value)
+                _plot.Legend.ValueLabels2(_intArrayC(GetCheckedListBox3().SelectedIndex + 1)).VerticalSpace = Convert.ToInt32(SpinBox34.Value)
             ElseIf Items = SpinBox43.Name Then
-                _plot.Legend.SLab(_intArrayB(GetCheckedListBox2().SelectedIndex + 1)).VerticalSpace = Convert.ToInt32(SpinBox43.Value)
+                _plot.Legend.SymbolLabels(_intArrayB(GetCheckedListBox2().SelectedIndex + 1)).VerticalSpace = Convert.ToInt32(SpinBox43.Value)
             ElseIf Items = SpinBox5.Name Then
-                _plot.Legend.TLab(0).Width = Convert.ToInt32(SpinBox5.Value)
+                _plot.Legend.TextLabels(0).Width = Convert.ToInt32(SpinBox5.Value)
             ElseIf Items = SpinBox2.Name Then
-                _plot.Legend.TLab(_intArrayA(GetCheckedListBox1().SelectedIndex + 1)).Width = Convert.ToInt32(SpinBox2.Value)
+                _plot.Legend.TextLabels(_intArrayA(GetCheckedListBox1().SelectedIndex + 1)).Width = Convert.ToInt32(SpinBox2.Value)
             ElseIf Items = SpinBox4.Name Then
-                _plot.Legend.TLab(0).Length = Convert.ToInt32(SpinBox4.Value)
+                _plot.Legend.TextLabels(0).Length = Convert.ToInt32(SpinBox4.Value)
             ElseIf Items = SpinBox3.Name Then
-                _plot.Legend.TLab(_intArrayA(GetCheckedListBox1().SelectedIndex + 1)).Length = Convert.ToInt32(SpinBox3.Value)
+                _plot.Legend.TextLabels(_intArrayA(GetCheckedListBox1().SelectedIndex + 1)).Length = Convert.ToInt32(SpinBox3.Value)
             ElseIf Items = SpinBox32.Name Then
-                _plot.Legend.VLab(0).Width = Convert.ToInt32(SpinBox32.Value)
+                _plot.Legend.ValueLabels2(0).Width = Convert.ToInt32(SpinBox32.Value)
             ElseIf Items = SpinBox2.Name Then
-                _plot.Legend.VLab(_intArrayC(GetCheckedListBox3().SelectedIndex + 1)).Width = Convert.ToInt32(SpinBox2.Value)
+                _plot.Legend.ValueLabels2(_intArrayC(GetCheckedListBox3().SelectedIndex + 1)).Width = Convert.ToInt32(SpinBox2.Value)
             ElseIf Items = SpinBox42.Name Then
-                _plot.Legend.VLab(0).Length = Convert.ToInt32(SpinBox42.Value)
+                _plot.Legend.ValueLabels2(0).Length = Convert.ToInt32(SpinBox42.Value)
             ElseIf Items = SpinBox15.Name Then
-                _plot.Legend.VLab(_intArrayC(GetCheckedListBox3().SelectedIndex + 1)).Length = Convert.ToInt32(SpinBox15.Value)
+                _plot.Legend.ValueLabels2(_intArrayC(GetCheckedListBox3().SelectedIndex + 1)).Length = Convert.ToInt32(SpinBox15.Value)
             ElseIf Items = SpinBoxNC1.Name Then
                 ' The NC boxes do not map to Margin in order: NC4 sets 0, NC3 sets 1, NC1 sets 2
                 ' and NC2 sets 3.

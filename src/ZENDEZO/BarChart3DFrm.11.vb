@@ -40,28 +40,28 @@ Partial Public NotInheritable Class BarChart3DFrm
                 TempButton = SplitButton7
                 ' Wall indexes 0 to 5 follow the order of the six wall buttons; keep both handlers
                 ' in step when adding or moving a wall.
-                PlotRenderer3.RenderColorButton(i, TempButton, Chart.Wall(0).Area.Fill.SolidColor)
+                PlotRenderer3.RenderColorButton(i, TempButton, Chart.Wall(0).FillFormat.Fill.SolidColor)
                 SplitButton7 = CType(TempButton, SplitButton)
 
             Case SplitButton5.Name
                 TempButton = SplitButton5
-                PlotRenderer3.RenderColorButton(i, TempButton, Chart.Wall(1).Area.Fill.SolidColor)
+                PlotRenderer3.RenderColorButton(i, TempButton, Chart.Wall(1).FillFormat.Fill.SolidColor)
                 SplitButton5 = CType(TempButton, SplitButton)
             Case SplitButton3.Name
                 TempButton = SplitButton3
-                PlotRenderer3.RenderColorButton(i, TempButton, Chart.Wall(2).Area.Fill.SolidColor)
+                PlotRenderer3.RenderColorButton(i, TempButton, Chart.Wall(2).FillFormat.Fill.SolidColor)
                 SplitButton3 = CType(TempButton, SplitButton)
             Case SplitButton1.Name
                 TempButton = SplitButton1
-                PlotRenderer3.RenderColorButton(i, TempButton, Chart.Wall(3).Area.Fill.SolidColor)
+                PlotRenderer3.RenderColorButton(i, TempButton, Chart.Wall(3).FillFormat.Fill.SolidColor)
                 SplitButton1 = CType(TempButton, SplitButton)
             Case SplitButtonControl02.Name
                 TempButton = SplitButtonControl02
-                PlotRenderer3.RenderColorButton(i, TempButton, Chart.Wall(4).Area.Fill.SolidColor)
+                PlotRenderer3.RenderColorButton(i, TempButton, Chart.Wall(4).FillFormat.Fill.SolidColor)
                 SplitButtonControl02 = CType(TempButton, SplitButton)
             Case SplitButtonControl04.Name
                 TempButton = SplitButtonControl04
-                PlotRenderer3.RenderColorButton(i, TempButton, Chart.Wall(5).Area.Fill.SolidColor)
+                PlotRenderer3.RenderColorButton(i, TempButton, Chart.Wall(5).FillFormat.Fill.SolidColor)
                 SplitButtonControl04 = CType(TempButton, SplitButton)
 
             Case Light_Color_Button().Name
@@ -72,15 +72,15 @@ Partial Public NotInheritable Class BarChart3DFrm
                 'FillStripBackground
             Case GetSlot08().Name
                 TempButton = GetSlot08()
-                PlotRenderer3.RenderColorButton(i, TempButton, Chart.FillStrip(0).Area.Fill.SolidColor)
+                PlotRenderer3.RenderColorButton(i, TempButton, Chart.FillStrip(0).FillFormat.Fill.SolidColor)
                 SetSlot08(CType(TempButton, SplitButton))
             Case GetSlot17().Name
                 TempButton = GetSlot17()
-                PlotRenderer3.RenderColorButton(i, TempButton, Chart.FillStrip(1).Area.Fill.SolidColor)
+                PlotRenderer3.RenderColorButton(i, TempButton, Chart.FillStrip(1).FillFormat.Fill.SolidColor)
                 SetSlot17(CType(TempButton, SplitButton))
             Case GetSlot28().Name
                 TempButton = GetSlot28()
-                PlotRenderer3.RenderColorButton(i, TempButton, Chart.FillStrip(2).Area.Fill.SolidColor)
+                PlotRenderer3.RenderColorButton(i, TempButton, Chart.FillStrip(2).FillFormat.Fill.SolidColor)
                 SetSlot28(CType(TempButton, SplitButton))
 
             Case GetSplitButton1().Name
@@ -123,32 +123,32 @@ Partial Public NotInheritable Class BarChart3DFrm
             Case SplitButton7.Name
                 ActiveTopicId = 70
                 TempButton = SplitButton7
-                PlotRenderer3.EditColor(TempButton, Chart.Wall(0).Area.Fill.SolidColor, FormType)
+                PlotRenderer3.EditColor(TempButton, Chart.Wall(0).FillFormat.Fill.SolidColor, FormType)
                 SplitButton7 = CType(TempButton, SplitButton)
             Case SplitButton5.Name
                 ActiveTopicId = 71
                 TempButton = SplitButton5
-                PlotRenderer3.EditColor(TempButton, Chart.Wall(1).Area.Fill.SolidColor, FormType)
+                PlotRenderer3.EditColor(TempButton, Chart.Wall(1).FillFormat.Fill.SolidColor, FormType)
                 SplitButton5 = CType(TempButton, SplitButton)
             Case SplitButton3.Name
                 ActiveTopicId = 72
                 TempButton = SplitButton3
-                PlotRenderer3.EditColor(TempButton, Chart.Wall(2).Area.Fill.SolidColor, FormType)
+                PlotRenderer3.EditColor(TempButton, Chart.Wall(2).FillFormat.Fill.SolidColor, FormType)
                 SplitButton3 = CType(TempButton, SplitButton)
             Case SplitButton1.Name
                 ActiveTopicId = 73
                 TempButton = SplitButton1
-                PlotRenderer3.EditColor(TempButton, Chart.Wall(3).Area.Fill.SolidColor, FormType)
+                PlotRenderer3.EditColor(TempButton, Chart.Wall(3).FillFormat.Fill.SolidColor, FormType)
                 SplitButton1 = CType(TempButton, SplitButton)
             Case SplitButtonControl02.Name
                 ActiveTopicId = 74
                 TempButton = SplitButtonControl02
-                PlotRenderer3.EditColor(TempButton, Chart.Wall(4).Area.Fill.SolidColor, FormType)
+                PlotRenderer3.EditColor(TempButton, Chart.Wall(4).FillFormat.Fill.SolidColor, FormType)
                 SplitButtonControl02 = CType(TempButton, SplitButton)
             Case SplitButtonControl04.Name
                 ActiveTopicId = 75
                 TempButton = SplitButtonControl04
-                PlotRenderer3.EditColor(TempButton, Chart.Wall(5).Area.Fill.SolidColor, FormType)
+                PlotRenderer3.EditColor(TempButton, Chart.Wall(5).FillFormat.Fill.SolidColor, FormType)
                 SplitButtonControl04 = CType(TempButton, SplitButton)
 
             Case Light_Color_Button().Name
@@ -160,17 +160,17 @@ Partial Public NotInheritable Class BarChart3DFrm
             Case GetSlot08().Name
                 ActiveTopicId = 77
                 TempButton = GetSlot08()
-                PlotRenderer3.EditColor(TempButton, Chart.FillStrip(0).Area.Fill.SolidColor, FormType)
+                PlotRenderer3.EditColor(TempButton, Chart.FillStrip(0).FillFormat.Fill.SolidColor, FormType)
                 SetSlot08(CType(TempButton, SplitButton))
             Case GetSlot17().Name
                 ActiveTopicId = 78
                 TempButton = GetSlot17()
-                PlotRenderer3.EditColor(TempButton, Chart.FillStrip(1).Area.Fill.SolidColor, FormType)
+                PlotRenderer3.EditColor(TempButton, Chart.FillStrip(1).FillFormat.Fill.SolidColor, FormType)
                 SetSlot17(CType(TempButton, SplitButton))
             Case GetSlot28().Name
                 ActiveTopicId = 79
                 TempButton = GetSlot28()
-                PlotRenderer3.EditColor(TempButton, Chart.FillStrip(2).Area.Fill.SolidColor, FormType)
+                PlotRenderer3.EditColor(TempButton, Chart.FillStrip(2).FillFormat.Fill.SolidColor, FormType)
                 SetSlot28(CType(TempButton, SplitButton))
             Case GetSplitButton1().Name
                 ActiveTopicId = 80
@@ -225,7 +225,7 @@ Partial Public NotInheritable Class BarChart3DFrm
         ' Needs a selected row, because GetItemChecked throws on the -1 that SelectedIndex gives
         ' when nothing is selected.
         isChecked = GetListBoxGroupLegend().GetItemChecked(GetListBoxGroupLegend().SelectedIndex)
-        With Chart.Legend.GLab(ii)
+        With Chart.Legend.GroupLabels(ii)
             If isChecked = False Then
                 .Show = Enums._ShowType.Hide
                 ' Panel NC92 is enabled only while the group label is shown.

@@ -330,7 +330,7 @@ Partial Public NotInheritable Class BarChart3DFrm
     spin = GetSpinGLabelSymbolSize()
     ' The symbol size comes from GLab(0), while the custom label, its text and the custom font
     ' below use GLab(1).
-    BindSpinBox(spin, Chart.Legend.GLab(0).SymbolSize)
+    BindSpinBox(spin, Chart.Legend.GroupLabels(0).SymbolSize)
     SpinGLabelSymbolSize = spin
     cbo = DropDownLegendDispSymGrp
     BindComboBoxIndex(cbo, StringTable.ReadString(60753), Chart.Legend.GLabSymDisplayType)
@@ -352,15 +352,15 @@ Partial Public NotInheritable Class BarChart3DFrm
     Button13 = btn
     chk = GetCheckGLabelCustomLabel()
     ctl = GetTextBoxGLabelText()
-    BindCheckBox(chk, ctl, Chart.Legend.GLab(1).CustomLabel)
+    BindCheckBox(chk, ctl, Chart.Legend.GroupLabels(1).CustomLabel)
     TextBoxGLabelText = ctl
     CheckGLabelCustomLabel = chk
     Dim txt As TextBoxNC = GetTextBoxGLabelText()
-    SetTextBoxValue(1, txt, Chart.Legend.GLab(1).TxT.Text)
+    SetTextBoxValue(1, txt, Chart.Legend.GroupLabels(1).TxT.Text)
     TextBoxGLabelText = txt
     chk = GetCheckGLabelCustomFont()
     ctl = GetBtnGLabelFontI()
-    BindCheckBox(chk, ctl, Chart.Legend.GLab(1).CustomFont)
+    BindCheckBox(chk, ctl, Chart.Legend.GroupLabels(1).CustomFont)
     SetBtnGLabelFontI(ctl)
     CheckGLabelCustomFont = chk
     btn = GetBtnGLabelFontI()

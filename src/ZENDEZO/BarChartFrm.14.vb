@@ -93,7 +93,7 @@ Partial Public NotInheritable Class BarChartFrm
         End If
         ' The mapping is reversed from the control order. Orientation 1 checks FirstRadioButton
         ' and 0 checks SecondRadioButton. Other values change neither button.
-        Select Case Chart.PD.Orientation
+        Select Case Chart.PlotData.Orientation
             Case 1
                 FirstRadioButton.Checked = True
             Case 0
@@ -223,22 +223,22 @@ Partial Public NotInheritable Class BarChartFrm
         InitButton(ButtonNC9)
         InitButton(ButtonNC8)
 
-        InitCheckBoxEnable(CheckBox1, TextBox10, Chart.Legend.GLab(1).CustomLabel)
-        InitCheckBoxEnable(CheckBox23, Button15, Chart.Legend.GLab(1).CustomFont)
-        InitCheckBoxEnable(CheckBox32, Button6, Chart.Legend.GLab(1).CustomLayout)
-        InitCheckBoxEnable(CheckBox032, Panel0342, Chart.Legend.GLab(1).CustomSize)
-        SyncCheckState(CheckBox066, Chart.Legend.GLab(1).NewColumn)
-        InitCheckBoxEnable(CheckBox086, SpinBox084, Chart.Legend.GLab(1).ShowVertSpace)
-        InitCheckBoxEnable(GroupCustomTitleCheckBox, Panel106, Chart.Legend.GLab(1).CustomTitle)
-        SetTextBoxValue(1, TextBox10, Chart.Legend.GLab(1).TxT.Text)
+        InitCheckBoxEnable(CheckBox1, TextBox10, Chart.Legend.GroupLabels(1).CustomLabel)
+        InitCheckBoxEnable(CheckBox23, Button15, Chart.Legend.GroupLabels(1).CustomFont)
+        InitCheckBoxEnable(CheckBox32, Button6, Chart.Legend.GroupLabels(1).CustomLayout)
+        InitCheckBoxEnable(CheckBox032, Panel0342, Chart.Legend.GroupLabels(1).CustomSize)
+        SyncCheckState(CheckBox066, Chart.Legend.GroupLabels(1).NewColumn)
+        InitCheckBoxEnable(CheckBox086, SpinBox084, Chart.Legend.GroupLabels(1).ShowVertSpace)
+        InitCheckBoxEnable(GroupCustomTitleCheckBox, Panel106, Chart.Legend.GroupLabels(1).CustomTitle)
+        SetTextBoxValue(1, TextBox10, Chart.Legend.GroupLabels(1).TxT.Text)
         InitButton(Button15)
         InitButton(Button6)
         ' GLab(0) is read here only for its symbol size. Every other group label field in this
         ' block comes from element 1.
-        InitSpinBox(SpinBox04, Chart.Legend.GLab(0).SymbolSize)
-        InitSpinBox(SpinBox33, Chart.Legend.GLab(1).SymbolSize)
-        InitSpinBox(SpinBox084, Chart.Legend.GLab(1).VerticalSpace)
-        SetTextBoxValue(1, TextBox108, Chart.Legend.GLab(1).Title.Text)
+        InitSpinBox(SpinBox04, Chart.Legend.GroupLabels(0).SymbolSize)
+        InitSpinBox(SpinBox33, Chart.Legend.GroupLabels(1).SymbolSize)
+        InitSpinBox(SpinBox084, Chart.Legend.GroupLabels(1).VerticalSpace)
+        SetTextBoxValue(1, TextBox108, Chart.Legend.GroupLabels(1).Title.Text)
         InitButton(GroupTitleFontButton)
         InitButton(GroupTitleLayoutButton)
         InitButton(Button172)
@@ -253,8 +253,8 @@ Partial Public NotInheritable Class BarChartFrm
         Else
             Panel28.Enabled = True
         End If
-        InitSpinBox(SpinBox29, Chart.Legend.VLab(0).Width)
-        InitSpinBox(SpinBox31, Chart.Legend.VLab(0).Length)
+        InitSpinBox(SpinBox29, Chart.Legend.ValueLabels2(0).Width)
+        InitSpinBox(SpinBox31, Chart.Legend.ValueLabels2(0).Length)
         If Not _isLoaded Then
             AddHandler CheckedListBox092.SelectedIndexChanged, AddressOf OnVerticalLabelChecked
             AddHandler CheckedListBox092.ItemCheck, AddressOf OnItemCheck
@@ -262,27 +262,27 @@ Partial Public NotInheritable Class BarChartFrm
         FillVLabelList(0)
         PanelNC7.Enabled = False
 
-        SetTextBoxValue(1, TextBoxNC2, Chart.Legend.VLab(1).TxT.Text)
-        InitCheckBoxEnable(CheckBoxNC9, ButtonNC11, Chart.Legend.VLab(1).CustomFont)
-        InitCheckBoxEnable(CheckBoxNC8, ButtonNC10, Chart.Legend.VLab(1).CustomLayout)
-        InitCheckBoxEnable(CheckBoxNC7, SpinBoxNC3, Chart.Legend.VLab(1).CustomWidth)
-        InitCheckBoxEnable(CheckBoxNC6, SpinBoxNC2, Chart.Legend.VLab(1).CustomLength)
-        SyncCheckState(CheckBoxNC5, Chart.Legend.VLab(1).NewColumn)
-        InitCheckBoxEnable(CheckBoxNC4, SpinBoxNC1, Chart.Legend.VLab(1).ShowVertSpace)
-        InitCheckBoxEnable(CheckBoxNC3, PanelNC8, Chart.Legend.VLab(1).CustomTitle)
+        SetTextBoxValue(1, TextBoxNC2, Chart.Legend.ValueLabels2(1).TxT.Text)
+        InitCheckBoxEnable(CheckBoxNC9, ButtonNC11, Chart.Legend.ValueLabels2(1).CustomFont)
+        InitCheckBoxEnable(CheckBoxNC8, ButtonNC10, Chart.Legend.ValueLabels2(1).CustomLayout)
+        InitCheckBoxEnable(CheckBoxNC7, SpinBoxNC3, Chart.Legend.ValueLabels2(1).CustomWidth)
+        InitCheckBoxEnable(CheckBoxNC6, SpinBoxNC2, Chart.Legend.ValueLabels2(1).CustomLength)
+        SyncCheckState(CheckBoxNC5, Chart.Legend.ValueLabels2(1).NewColumn)
+        InitCheckBoxEnable(CheckBoxNC4, SpinBoxNC1, Chart.Legend.ValueLabels2(1).ShowVertSpace)
+        InitCheckBoxEnable(CheckBoxNC3, PanelNC8, Chart.Legend.ValueLabels2(1).CustomTitle)
         InitButton(ButtonNC11)
         InitButton(ButtonNC10)
-        InitSpinBox(SpinBoxNC3, Chart.Legend.VLab(1).Width)
-        InitSpinBox(SpinBoxNC2, Chart.Legend.VLab(1).Length)
-        InitSpinBox(SpinBoxNC1, Chart.Legend.VLab(1).VerticalSpace)
-        SetTextBoxValue(1, TextBoxNC1, Chart.Legend.VLab(1).Title.Text)
+        InitSpinBox(SpinBoxNC3, Chart.Legend.ValueLabels2(1).Width)
+        InitSpinBox(SpinBoxNC2, Chart.Legend.ValueLabels2(1).Length)
+        InitSpinBox(SpinBoxNC1, Chart.Legend.ValueLabels2(1).VerticalSpace)
+        SetTextBoxValue(1, TextBoxNC1, Chart.Legend.ValueLabels2(1).Title.Text)
         InitButton(ButtonNC13)
         InitButton(ButtonNC12)
         InitButton(Button23)
         InitButton(Button222)
 
         SetComboSelection(ComboBox044, symSizeItems, Chart.Legend.SLabUseActualSymSize)
-        InitSpinBox(SpinBox052, Chart.Legend.SLab(0).SymbolSize)
+        InitSpinBox(SpinBox052, Chart.Legend.SymbolLabels(0).SymbolSize)
         squaresItems = StringTable.ReadString(60919)
         SetComboSelection(ComboBox040, squaresItems, Chart.Legend.SLabDisplayAsSquares)
         If Not _isLoaded Then
@@ -295,18 +295,18 @@ Partial Public NotInheritable Class BarChartFrm
         ApplyLegendSelection()
         PanelNC10.Enabled = False
 
-        SetTextBoxValue(1, TextBoxControl20, Chart.Legend.SLab(1).TxT.Text)
-        InitCheckBoxEnable(CheckBoxControl26, ButtonNC15, Chart.Legend.SLab(1).CustomFont)
-        InitCheckBoxEnable(CheckBoxControl24, ButtonNC14, Chart.Legend.SLab(1).CustomLayout)
-        InitCheckBoxEnable(CheckBoxControl18, PanelControl12, Chart.Legend.SLab(1).CustomSize)
-        SyncCheckState(CheckBoxControl10, Chart.Legend.SLab(1).NewColumn)
-        InitCheckBoxEnable(CheckBoxControl8, SpinBoxNC4, Chart.Legend.SLab(1).ShowVertSpace)
-        InitCheckBoxEnable(CheckBoxControl6, PanelNC11, Chart.Legend.SLab(1).CustomTitle)
+        SetTextBoxValue(1, TextBoxControl20, Chart.Legend.SymbolLabels(1).TxT.Text)
+        InitCheckBoxEnable(CheckBoxControl26, ButtonNC15, Chart.Legend.SymbolLabels(1).CustomFont)
+        InitCheckBoxEnable(CheckBoxControl24, ButtonNC14, Chart.Legend.SymbolLabels(1).CustomLayout)
+        InitCheckBoxEnable(CheckBoxControl18, PanelControl12, Chart.Legend.SymbolLabels(1).CustomSize)
+        SyncCheckState(CheckBoxControl10, Chart.Legend.SymbolLabels(1).NewColumn)
+        InitCheckBoxEnable(CheckBoxControl8, SpinBoxNC4, Chart.Legend.SymbolLabels(1).ShowVertSpace)
+        InitCheckBoxEnable(CheckBoxControl6, PanelNC11, Chart.Legend.SymbolLabels(1).CustomTitle)
         InitButton(ButtonNC15)
         InitButton(ButtonNC14)
-        InitSpinBox(SpinBoxControl14, Chart.Legend.SLab(1).SymbolSize)
-        InitSpinBox(SpinBoxNC4, Chart.Legend.SLab(1).VerticalSpace)
-        SetTextBoxValue(1, TextBoxControl4, Chart.Legend.SLab(1).Title.Text)
+        InitSpinBox(SpinBoxControl14, Chart.Legend.SymbolLabels(1).SymbolSize)
+        InitSpinBox(SpinBoxNC4, Chart.Legend.SymbolLabels(1).VerticalSpace)
+        SetTextBoxValue(1, TextBoxControl4, Chart.Legend.SymbolLabels(1).Title.Text)
         InitButton(ButtonControl2)
         InitButton(ButtonNC16)
 
@@ -432,22 +432,22 @@ Partial Public NotInheritable Class BarChartFrm
         SetComboText(ComboBox048, lineItems, Chart.GridLine1(1).Txt)
         SetComboText(ComboBox038, lineItems, Chart.GridLine2(1).Txt)
 
-        InitCheckBoxEnable(CheckBox068, Panel060, Chart.PD.ShowBackgroundFill)
-        InitFillSplitButton(SplitButton066, Chart.PD.BackgroundFill)
-        InitSpinBox(SpinBox062, Chart.PD.BackgroundTransparency)
-        InitCheckBoxEnable(CheckBox070, SplitButton058, Chart.PD.ShowBackgroundFrame)
-        InitLineGroupButton(SplitButton058, Chart.PD.BackgroundFrame)
-        InitCheckBoxEnable(ShowGridCheckBox, ChartPanel, Chart.PD.ShowInteriorFill)
-        InitFillSplitButton(SplitButton12, Chart.PD.InteriorFill)
-        InitSpinBox(SpinBox13, Chart.PD.InteriorTransparency)
-        InitSpinBox(SpinBox6, Chart.PD.DataHeight)
-        InitSpinBox(SpinBox5, Chart.PD.DataWidth)
+        InitCheckBoxEnable(CheckBox068, Panel060, Chart.PlotData.ShowBackgroundFill)
+        InitFillSplitButton(SplitButton066, Chart.PlotData.BackgroundFill)
+        InitSpinBox(SpinBox062, Chart.PlotData.BackgroundTransparency)
+        InitCheckBoxEnable(CheckBox070, SplitButton058, Chart.PlotData.ShowBackgroundFrame)
+        InitLineGroupButton(SplitButton058, Chart.PlotData.BackgroundFrame)
+        InitCheckBoxEnable(ShowGridCheckBox, ChartPanel, Chart.PlotData.ShowInteriorFill)
+        InitFillSplitButton(SplitButton12, Chart.PlotData.InteriorFill)
+        InitSpinBox(SpinBox13, Chart.PlotData.InteriorTransparency)
+        InitSpinBox(SpinBox6, Chart.PlotData.DataHeight)
+        InitSpinBox(SpinBox5, Chart.PlotData.DataWidth)
         ' The margin indices are not in control order. SpinSlot1 to SpinSlot4 show Margin 2, 3, 0
         ' and 1.
-        InitSpinBox(SpinSlot1, Chart.PD.Margin(2))
-        InitSpinBox(SpinSlot2, Chart.PD.Margin(3))
-        InitSpinBox(SpinSlot4, Chart.PD.Margin(0))
-        InitSpinBox(SpinSlot3, Chart.PD.Margin(1))
+        InitSpinBox(SpinSlot1, Chart.PlotData.Margin(2))
+        InitSpinBox(SpinSlot2, Chart.PlotData.Margin(3))
+        InitSpinBox(SpinSlot4, Chart.PlotData.Margin(0))
+        InitSpinBox(SpinSlot3, Chart.PlotData.Margin(1))
         InitButton(Button080)
         InitButton(Button078)
         InitButton(Button0762)
@@ -502,15 +502,15 @@ Partial Public NotInheritable Class BarChartFrm
         End With
         FillCommentList(0)
 
-        InitSpinBox(SpinBox2, Chart.Ex.NumGroups)
-        InitSpinBox(ThirdSpinBox, Chart.Ex.NumSubGroups)
+        InitSpinBox(SpinBox2, Chart.AxisLimits.NumGroups)
+        InitSpinBox(ThirdSpinBox, Chart.AxisLimits.NumSubGroups)
         If Not _isLoaded Then
             AddHandler RadioButton106.CheckedChanged, AddressOf Radio_PercDone_CheckedChanged
             AddHandler RadioButton104.CheckedChanged, AddressOf Radio_PercDone_CheckedChanged
         End If
         ' Panel092 is enabled only when Custom is 1. Values other than 0 and 1 leave both radios
         ' and the panel unchanged.
-        Select Case Chart.Ex.Custom
+        Select Case Chart.AxisLimits.Custom
             Case 0
                 RadioButton106.Checked = True
                 Panel092.Enabled = False
@@ -520,8 +520,8 @@ Partial Public NotInheritable Class BarChartFrm
         End Select
         ' CStr formats the number with the current culture, so the decimal separator in these
         ' combo texts follows the user's regional settings.
-        SetComboText(ComboBox094, StringTable.ReadString(80702), CStr(Chart.Ex.YMin))
-        SetComboText(ComboBox098, StringTable.ReadString(80813), CStr(Chart.Ex.YMax))
+        SetComboText(ComboBox094, StringTable.ReadString(80702), CStr(Chart.AxisLimits.YMin))
+        SetComboText(ComboBox098, StringTable.ReadString(80813), CStr(Chart.AxisLimits.YMax))
 
         ' TogglePanelCollapse gets True only when PlotWidth is exactly 1. The icon below shows
         ' Expand only for 0 and Collapse for every other value, so the two are decided separately.

@@ -381,27 +381,27 @@ Partial Public NotInheritable Class CFPlotFrm
                     ' which then gives the GLab index.
                     GroupIndex = _scatterPlot.Legend.GroupOrder(CheckedList4.SelectedIndex + 1)
                     MovingCheckBox = CheckBoxSix()
-                    Call PlotRenderer3.SetFlagFromCheckBox(MovingCheckBox, _scatterPlot.Legend.GLab(GroupIndex).NewColumn)
+                    Call PlotRenderer3.SetFlagFromCheckBox(MovingCheckBox, _scatterPlot.Legend.GroupLabels(GroupIndex).NewColumn)
                     CheckBoxSix = CType(MovingCheckBox, CheckBoxNC)
                 Case CheckBoxNine().Name
                     ' _groupIds maps the selected title list position, plus one, to a TLab index.
                     TLabOrder = _groupIds(CheckedList1.SelectedIndex + 1)
                     MovingCheckBox = CheckBoxNine()
-                    Call PlotRenderer3.SetFlagFromCheckBox(MovingCheckBox, _scatterPlot.Legend.TLab(TLabOrder).NewColumn)
+                    Call PlotRenderer3.SetFlagFromCheckBox(MovingCheckBox, _scatterPlot.Legend.TextLabels(TLabOrder).NewColumn)
                     CheckBoxNine = CType(MovingCheckBox, CheckBoxNC)
                 Case CheckBoxTwo().Name
                     ' _groupValues maps the selected variable list position, plus one, to a VLab
                     ' index.
                     VLabOrder = _groupValues(CheckedList3.SelectedIndex + 1)
                     MovingCheckBox = CheckBoxTwo()
-                    Call PlotRenderer3.SetFlagFromCheckBox(MovingCheckBox, _scatterPlot.Legend.VLab(VLabOrder).NewColumn)
+                    Call PlotRenderer3.SetFlagFromCheckBox(MovingCheckBox, _scatterPlot.Legend.ValueLabels2(VLabOrder).NewColumn)
                     CheckBoxTwo = CType(MovingCheckBox, CheckBoxNC)
                 Case CheckBoxThree().Name
                     ' _sLabIndex maps the selected symbol list position, plus one, to an SLab
                     ' index.
                     SLabOrder = _sLabIndex(CheckedList2.SelectedIndex + 1)
                     MovingCheckBox = CheckBoxThree()
-                    Call PlotRenderer3.SetFlagFromCheckBox(MovingCheckBox, _scatterPlot.Legend.SLab(SLabOrder).NewColumn)
+                    Call PlotRenderer3.SetFlagFromCheckBox(MovingCheckBox, _scatterPlot.Legend.SymbolLabels(SLabOrder).NewColumn)
                     CheckBoxThree = CType(MovingCheckBox, CheckBoxNC)
                     'Vertical space
                 Case CheckBox1.Name
@@ -411,28 +411,28 @@ Partial Public NotInheritable Class CFPlotFrm
                     GroupIndex = _scatterPlot.Legend.GroupOrder(CheckedList4.SelectedIndex + 1)
                     MovingCheckBox = CheckBox1
                     MovingPanel = PanelSeven()
-                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.GLab(GroupIndex).ShowVertSpace)
+                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.GroupLabels(GroupIndex).ShowVertSpace)
                     PanelSeven = CType(MovingPanel, PanelNC)
                     CheckBox1 = CType(MovingCheckBox, CheckBoxNC)
                 Case CheckBox2.Name
                     TLabOrder = _groupIds(CheckedList1.SelectedIndex + 1)
                     MovingCheckBox = CheckBox2
                     MovingPanel = Panel1
-                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.TLab(TLabOrder).ShowVertSpace)
+                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.TextLabels(TLabOrder).ShowVertSpace)
                     Panel1 = CType(MovingPanel, PanelNC)
                     CheckBox2 = CType(MovingCheckBox, CheckBoxNC)
                 Case CheckBox3.Name
                     VLabOrder = _groupValues(CheckedList3.SelectedIndex + 1)
                     MovingCheckBox = CheckBox3
                     MovingPanel = Panel2
-                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.VLab(VLabOrder).ShowVertSpace)
+                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.ValueLabels2(VLabOrder).ShowVertSpace)
                     Panel2 = CType(MovingPanel, PanelNC)
                     CheckBox3 = CType(MovingCheckBox, CheckBoxNC)
                 Case CheckBox4.Name
                     SLabOrder = _sLabIndex(CheckedList2.SelectedIndex + 1)
                     MovingCheckBox = CheckBox4
                     MovingPanel = Panel3
-                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.SLab(SLabOrder).ShowVertSpace)
+                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.SymbolLabels(SLabOrder).ShowVertSpace)
                     Panel3 = CType(MovingPanel, PanelNC)
                     CheckBox4 = CType(MovingCheckBox, CheckBoxNC)
                     'Custom titles
@@ -440,28 +440,28 @@ Partial Public NotInheritable Class CFPlotFrm
                     GroupIndex = _scatterPlot.Legend.GroupOrder(CheckedList4.SelectedIndex + 1)
                     MovingCheckBox = CheckBox5
                     MovingPanel = Panel6
-                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.GLab(GroupIndex).CustomTitle)
+                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.GroupLabels(GroupIndex).CustomTitle)
                     Panel6 = CType(MovingPanel, PanelNC)
                     CheckBox5 = CType(MovingCheckBox, CheckBoxNC)
                 Case CheckBox6.Name
                     TLabOrder = _groupIds(CheckedList1.SelectedIndex + 1)
                     MovingCheckBox = CheckBox6
                     MovingPanel = Panel7
-                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.TLab(TLabOrder).CustomTitle)
+                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.TextLabels(TLabOrder).CustomTitle)
                     Panel7 = CType(MovingPanel, PanelNC)
                     CheckBox6 = CType(MovingCheckBox, CheckBoxNC)
                 Case CheckBox7.Name
                     VLabOrder = _groupValues(CheckedList3.SelectedIndex + 1)
                     MovingCheckBox = CheckBox7
                     MovingPanel = Panel8
-                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.VLab(VLabOrder).CustomTitle)
+                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.ValueLabels2(VLabOrder).CustomTitle)
                     Panel8 = CType(MovingPanel, PanelNC)
                     CheckBox7 = CType(MovingCheckBox, CheckBoxNC)
                 Case CheckBox8.Name
                     SLabOrder = _sLabIndex(CheckedList2.SelectedIndex + 1)
                     MovingCheckBox = CheckBox8
                     MovingPanel = Panel9
-                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.SLab(SLabOrder).CustomTitle)
+                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.SymbolLabels(SLabOrder).CustomTitle)
                     Panel9 = CType(MovingPanel, PanelNC)
                     CheckBox8 = CType(MovingCheckBox, CheckBoxNC)
                     'Show groups
@@ -485,28 +485,28 @@ Partial Public NotInheritable Class CFPlotFrm
                     GroupIndex = _scatterPlot.Legend.GroupOrder(CheckedList4.SelectedIndex + 1)
                     MovingCheckBox = GetCheckBox022()
                     MovingPanel = Panel29
-                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.GLab(GroupIndex).CustomFont)
+                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.GroupLabels(GroupIndex).CustomFont)
                     Panel29 = CType(MovingPanel, PanelNC)
                     CheckBox022 = CType(MovingCheckBox, CheckBoxNC)
                 Case GetCheckBox01().Name
                     GroupIndex = _scatterPlot.Legend.GroupOrder(CheckedList4.SelectedIndex + 1)
                     MovingCheckBox = GetCheckBox01()
                     MovingPanel = Panel30
-                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.GLab(GroupIndex).CustomLabel)
+                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.GroupLabels(GroupIndex).CustomLabel)
                     Panel30 = CType(MovingPanel, PanelNC)
                     CheckBox01 = CType(MovingCheckBox, CheckBoxNC)
                 Case GetCheckBox03().Name
                     GroupIndex = _scatterPlot.Legend.GroupOrder(CheckedList4.SelectedIndex + 1)
                     MovingCheckBox = GetCheckBox03()
                     MovingPanel = Panel28
-                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.GLab(GroupIndex).CustomLayout)
+                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.GroupLabels(GroupIndex).CustomLayout)
                     Panel28 = CType(MovingPanel, PanelNC)
                     CheckBox03 = CType(MovingCheckBox, CheckBoxNC)
                 Case CheckBoxOne().Name
                     GroupIndex = _scatterPlot.Legend.GroupOrder(CheckedList4.SelectedIndex + 1)
                     MovingCheckBox = CheckBoxOne()
                     MovingPanel = PanelOne()
-                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.GLab(GroupIndex).CustomSize)
+                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.GroupLabels(GroupIndex).CustomSize)
                     PanelOne = CType(MovingPanel, PanelNC)
                     CheckBoxOne = CType(MovingCheckBox, CheckBoxNC)
                     'Title labels
@@ -514,35 +514,35 @@ Partial Public NotInheritable Class CFPlotFrm
                     TLabOrder = _groupIds(CheckedList1.SelectedIndex + 1)
                     MovingCheckBox = GetCheckBox052()
                     MovingPanel = Panel34
-                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.TLab(TLabOrder).CustomFont)
+                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.TextLabels(TLabOrder).CustomFont)
                     Panel342 = CType(MovingPanel, PanelNC)
                     CheckBox05 = CType(MovingCheckBox, CheckBoxNC)
                 Case GetCheckBox7().Name
                     TLabOrder = _groupIds(CheckedList1.SelectedIndex + 1)
                     MovingCheckBox = GetCheckBox7()
                     MovingPanel = PanelFour()
-                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.TLab(TLabOrder).ShowByGroups)
+                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.TextLabels(TLabOrder).ShowByGroups)
                     PanelFour = CType(MovingPanel, PanelNC)
                     CheckBox7 = CType(MovingCheckBox, CheckBoxNC)
                 Case GetCheckBox042().Name
                     TLabOrder = _groupIds(CheckedList1.SelectedIndex + 1)
                     MovingCheckBox = GetCheckBox042()
                     MovingPanel = Panel33
-                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.TLab(TLabOrder).CustomLayout)
+                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.TextLabels(TLabOrder).CustomLayout)
                     Panel33 = CType(MovingPanel, PanelNC)
                     CheckBox042 = CType(MovingCheckBox, CheckBoxNC)
                 Case GetCheckBox172().Name
                     TLabOrder = _groupIds(CheckedList1.SelectedIndex + 1)
                     MovingCheckBox = GetCheckBox172()
                     MovingPanel = Panel322
-                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.TLab(TLabOrder).CustomWidth)
+                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.TextLabels(TLabOrder).CustomWidth)
                     Panel322 = CType(MovingPanel, PanelNC)
                     CheckBox17 = CType(MovingCheckBox, CheckBoxNC)
                 Case GetCheckBox162().Name
                     TLabOrder = _groupIds(CheckedList1.SelectedIndex + 1)
                     MovingCheckBox = GetCheckBox162()
                     MovingPanel = Panel31
-                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.TLab(TLabOrder).CustomLength)
+                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.TextLabels(TLabOrder).CustomLength)
                     Panel31 = CType(MovingPanel, PanelNC)
                     CheckBox16 = CType(MovingCheckBox, CheckBoxNC)
                     'Variable labels
@@ -550,28 +550,28 @@ Partial Public NotInheritable Class CFPlotFrm
                     VLabOrder = _groupValues(CheckedList3.SelectedIndex + 1)
                     MovingCheckBox = GetCheckBox4()
                     MovingPanel = Panel22
-                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.VLab(VLabOrder).CustomFont)
+                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.ValueLabels2(VLabOrder).CustomFont)
                     Panel2 = CType(MovingPanel, PanelNC)
                     CheckBox4 = CType(MovingCheckBox, CheckBoxNC)
                 Case GetCheckBox3().Name
                     VLabOrder = _groupValues(CheckedList3.SelectedIndex + 1)
                     MovingCheckBox = GetCheckBox3()
                     MovingPanel = Panel1
-                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.VLab(VLabOrder).CustomLayout)
+                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.ValueLabels2(VLabOrder).CustomLayout)
                     Panel13 = CType(MovingPanel, PanelNC)
                     CheckBox3 = CType(MovingCheckBox, CheckBoxNC)
                 Case GetCheckBox2().Name
                     VLabOrder = _groupValues(CheckedList3.SelectedIndex + 1)
                     MovingCheckBox = GetCheckBox2()
                     MovingPanel = Panel532
-                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.VLab(VLabOrder).CustomWidth)
+                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.ValueLabels2(VLabOrder).CustomWidth)
                     Panel53 = CType(MovingPanel, PanelNC)
                     CheckBox2 = CType(MovingCheckBox, CheckBoxNC)
                 Case GetCheckBox13().Name
                     VLabOrder = _groupValues(CheckedList3.SelectedIndex + 1)
                     MovingCheckBox = GetCheckBox13()
                     MovingPanel = Panel51
-                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.VLab(VLabOrder).CustomLength)
+                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.ValueLabels2(VLabOrder).CustomLength)
                     Panel51 = CType(MovingPanel, PanelNC)
                     CheckBox1 = CType(MovingCheckBox, CheckBoxNC)
                     'Symbol labels
@@ -579,21 +579,21 @@ Partial Public NotInheritable Class CFPlotFrm
                     SLabOrder = _sLabIndex(CheckedList2.SelectedIndex + 1)
                     MovingCheckBox = GetCheckBox6()
                     MovingPanel = Panel82
-                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.SLab(SLabOrder).CustomFont)
+                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.SymbolLabels(SLabOrder).CustomFont)
                     Panel8 = CType(MovingPanel, PanelNC)
                     CheckBox6 = CType(MovingCheckBox, CheckBoxNC)
                 Case GetCheckBox5().Name
                     SLabOrder = _sLabIndex(CheckedList2.SelectedIndex + 1)
                     MovingCheckBox = GetCheckBox5()
                     MovingPanel = Panel7
-                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.SLab(SLabOrder).CustomLayout)
+                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.SymbolLabels(SLabOrder).CustomLayout)
                     Panel7 = CType(MovingPanel, PanelNC)
                     CheckBox5 = CType(MovingCheckBox, CheckBoxNC)
                 Case CheckBoxFive().Name
                     SLabOrder = _sLabIndex(CheckedList2.SelectedIndex + 1)
                     MovingCheckBox = CheckBoxFive()
                     MovingPanel = PanelThree()
-                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.SLab(SLabOrder).CustomSize)
+                    Call PlotRenderer3.ToggleControlAndFlag(MovingCheckBox, MovingPanel, _scatterPlot.Legend.SymbolLabels(SLabOrder).CustomSize)
                     PanelThree = CType(MovingPanel, PanelNC)
                     CheckBoxFive = CType(MovingCheckBox, CheckBoxNC)
 

@@ -65,36 +65,36 @@ Partial Public NotInheritable Class CFPlotFrm
                         ' GroupOrder maps the list position to the group number, because the list
                         ' order can differ from the group numbering.
                         nGroup = _scatterPlot.Legend.GroupOrder(CheckedList4.SelectedIndex + 1)
-                        _scatterPlot.Legend.GLab(nGroup).TxT.Text = TextBox06.Text
+                        _scatterPlot.Legend.GroupLabels(nGroup).TxT.Text = TextBox06.Text
 
                     Case TextBoxOne().Name
 
-                        _scatterPlot.Legend.TLab(_groupIds(CheckedList1.SelectedIndex + 1)).CombiningText = TextBoxOne().Text
+                        _scatterPlot.Legend.TextLabels(_groupIds(CheckedList1.SelectedIndex + 1)).CombiningText = TextBoxOne().Text
 
                     Case TextBox1.Name
 
-                        _scatterPlot.Legend.VLab(_groupValues(CheckedList3.SelectedIndex + 1)).TxT.Text = TextBox1.Text
+                        _scatterPlot.Legend.ValueLabels2(_groupValues(CheckedList3.SelectedIndex + 1)).TxT.Text = TextBox1.Text
 
                     Case TextBox2.Name
 
-                        _scatterPlot.Legend.SLab(_sLabIndex(CheckedList2.SelectedIndex + 1)).TxT.Text = TextBox2.Text
+                        _scatterPlot.Legend.SymbolLabels(_sLabIndex(CheckedList2.SelectedIndex + 1)).TxT.Text = TextBox2.Text
 
                     Case TextBox1.Name
 
                         nGroup = _scatterPlot.Legend.GroupOrder(CheckedList4.SelectedIndex + 1)
-                        _scatterPlot.Legend.GLab(nGroup).Title.Text = TextBox1.Text
+                        _scatterPlot.Legend.GroupLabels(nGroup).Title.Text = TextBox1.Text
 
                     Case TextBox2.Name
 
-                        _scatterPlot.Legend.TLab(_groupIds(CheckedList1.SelectedIndex + 1)).Title.Text = TextBox2.Text
+                        _scatterPlot.Legend.TextLabels(_groupIds(CheckedList1.SelectedIndex + 1)).Title.Text = TextBox2.Text
 
                     Case TextBox3.Name
 
-                        _scatterPlot.Legend.VLab(_groupValues(CheckedList3.SelectedIndex + 1)).Title.Text = TextBox3.Text
+                        _scatterPlot.Legend.ValueLabels2(_groupValues(CheckedList3.SelectedIndex + 1)).Title.Text = TextBox3.Text
 
                     Case TextBox4.Name
 
-                        _scatterPlot.Legend.SLab(_sLabIndex(CheckedList2.SelectedIndex + 1)).Title.Text = TextBox4.Text
+                        _scatterPlot.Legend.SymbolLabels(_sLabIndex(CheckedList2.SelectedIndex + 1)).Title.Text = TextBox4.Text
 
                     Case Else
                         ' Any other box stores nothing and only refreshes the group label list.

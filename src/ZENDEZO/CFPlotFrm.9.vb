@@ -106,17 +106,17 @@ Partial Public NotInheritable Class CFPlotFrm
                 Case SpinBoxEight().Name
                     ' Entry 0 is edited by its own spin, separately from the entries picked
                     ' through a list selection.
-                    With _scatterPlot.Legend.SLab(0)
+                    With _scatterPlot.Legend.SymbolLabels(0)
                         .SymbolSize = CInt(SpinBoxEight().Value)
                     End With
                 Case SpinBoxSeven().Name
                     ' _sLabIndex turns the list position (plus one) into the SLab index, so list
                     ' order and SLab order may differ.
-                    With _scatterPlot.Legend.SLab(_sLabIndex(CheckedList2.SelectedIndex + 1))
+                    With _scatterPlot.Legend.SymbolLabels(_sLabIndex(CheckedList2.SelectedIndex + 1))
                         .SymbolSize = CInt(SpinBoxSeven().Value)
                     End With
                 Case SpinBox04.Name
-                    With _scatterPlot.Legend.GLab(0)
+                    With _scatterPlot.Legend.GroupLabels(0)
                         .SymbolSize = CInt(SpinBox04.Value)
                     End With
                 Case MaximumSpinBox2.Name
@@ -124,59 +124,59 @@ Partial Public NotInheritable Class CFPlotFrm
                     ' GroupOrder maps the displayed position to the GLab index, so the list can be
                     ' reordered without moving the stored labels.
                     K = _scatterPlot.Legend.GroupOrder(CheckedList4.SelectedIndex + 1)
-                    With _scatterPlot.Legend.GLab(K)
+                    With _scatterPlot.Legend.GroupLabels(K)
                         .SymbolSize = CInt(MaximumSpinBox2.Value)
                     End With
                 Case SpinBoxTen().Name
                     Dim K As Integer
                     K = _scatterPlot.Legend.GroupOrder(CheckedList4.SelectedIndex + 1)
-                    With _scatterPlot.Legend.GLab(K)
+                    With _scatterPlot.Legend.GroupLabels(K)
                         .VerticalSpace = CInt(SpinBoxTen().Value)
                     End With
                 Case SpinBox1.Name
                     ' _groupIds maps the list position to the TLab index, just as _groupValues
                     ' does for VLab.
-                    With _scatterPlot.Legend.TLab(_groupIds(CheckedList1.SelectedIndex + 1))
+                    With _scatterPlot.Legend.TextLabels(_groupIds(CheckedList1.SelectedIndex + 1))
                         .VerticalSpace = CInt(SpinBox1.Value)
                     End With
                 Case SpinBox2.Name
-                    With _scatterPlot.Legend.VLab(_groupValues(CheckedList3.SelectedIndex + 1))
+                    With _scatterPlot.Legend.ValueLabels2(_groupValues(CheckedList3.SelectedIndex + 1))
                         .VerticalSpace = CInt(SpinBox2.Value)
                     End With
                 Case SpinBox3.Name
-                    With _scatterPlot.Legend.SLab(_sLabIndex(CheckedList2.SelectedIndex + 1))
+                    With _scatterPlot.Legend.SymbolLabels(_sLabIndex(CheckedList2.SelectedIndex + 1))
                         .VerticalSpace = CInt(SpinBox3.Value)
                     End With
                 Case SpinBox20.Name
-                    With _scatterPlot.Legend.TLab(0)
+                    With _scatterPlot.Legend.TextLabels(0)
                         .Width = CInt(SpinBox20.Value)
                     End With
                 Case SpinBox12.Name
-                    With _scatterPlot.Legend.TLab(_groupIds(CheckedList1.SelectedIndex + 1))
+                    With _scatterPlot.Legend.TextLabels(_groupIds(CheckedList1.SelectedIndex + 1))
                         .Width = CInt(SpinBox12.Value)
                     End With
                 Case SpinBox18.Name
-                    With _scatterPlot.Legend.TLab(0)
+                    With _scatterPlot.Legend.TextLabels(0)
                         .Length = CInt(SpinBox18.Value)
                     End With
                 Case SpinBox15.Name
-                    With _scatterPlot.Legend.TLab(_groupIds(CheckedList1.SelectedIndex + 1))
+                    With _scatterPlot.Legend.TextLabels(_groupIds(CheckedList1.SelectedIndex + 1))
                         .Length = CInt(SpinBox15.Value)
                     End With
                 Case SpinBox2.Name
-                    With _scatterPlot.Legend.VLab(0)
+                    With _scatterPlot.Legend.ValueLabels2(0)
                         .Width = CInt(SpinBox2.Value)
                     End With
                 Case SpinBox54.Name
-                    With _scatterPlot.Legend.VLab(_groupValues(CheckedList3.SelectedIndex + 1))
+                    With _scatterPlot.Legend.ValueLabels2(_groupValues(CheckedList3.SelectedIndex + 1))
                         .Width = CInt(SpinBox54.Value)
                     End With
                 Case SpinBox3.Name
-                    With _scatterPlot.Legend.VLab(0)
+                    With _scatterPlot.Legend.ValueLabels2(0)
                         .Length = CInt(SpinBox3.Value)
                     End With
                 Case SpinBox52.Name
-                    With _scatterPlot.Legend.VLab(_groupValues(CheckedList3.SelectedIndex + 1))
+                    With _scatterPlot.Legend.ValueLabels2(_groupValues(CheckedList3.SelectedIndex + 1))
                         .Length = CInt(SpinBox52.Value)
                     End With
                 Case SpinSlot28.Name

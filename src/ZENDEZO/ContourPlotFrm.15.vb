@@ -34,11 +34,11 @@ Partial Public NotInheritable Class ContourPlotFrm
         BindSymbolSplitButton(SplitButton, ContourPlot.DataSymbol)
 
         'X and Z slices
-        BindSpinBox(SpinBox25, ContourPlot.PD.XSlices)
-        BindSpinBox(SpinBox27, ContourPlot.PD.ZSlices)
+        BindSpinBox(SpinBox25, ContourPlot.PlotData.XSlices)
+        BindSpinBox(SpinBox27, ContourPlot.PlotData.ZSlices)
         ' Only Automatic enables the slice-count panel. Any other mode is treated as custom values
         ' and enables TextBox24 instead, so the two always end up in opposite states.
-        If ContourPlot.PD.ZSliceType = ContourRenderer.ZSliceMode.Automatic Then
+        If ContourPlot.PlotData.ZSliceType = ContourRenderer.ZSliceMode.Automatic Then
             RadioButton22.Checked = True
             Panel26.Enabled = True
             TextBox24.Enabled = False
@@ -87,43 +87,43 @@ Partial Public NotInheritable Class ContourPlotFrm
         SetTextBoxValue(0, TextBoxNCSlot48, CStr(ContourPlot.GradientRangeCustomMax))
 
         'Gradient Legend
-        BindCheckBox(CheckBoxNCSlot22, PanelNCSlot74, ContourPlot.GL.ShowGradientLegend)
+        BindCheckBox(CheckBoxNCSlot22, PanelNCSlot74, ContourPlot.GradientLegend.ShowGradientLegend)
 
         'Frame
-        BindCheckBox(CheckBoxNCSlot28, SplitButtonSlot24, ContourPlot.GL.ShowFrame)
+        BindCheckBox(CheckBoxNCSlot28, SplitButtonSlot24, ContourPlot.GradientLegend.ShowFrame)
 
         'Title
-        BindCheckBox(CheckBoxNCSlot80, PanelNCSlot82, ContourPlot.GL.ShowTitle)
+        BindCheckBox(CheckBoxNCSlot80, PanelNCSlot82, ContourPlot.GradientLegend.ShowTitle)
 
         'Labels
-        BindCheckBox(CheckBoxNCSlot32, PanelNCSlot92, ContourPlot.GL.ShowLabels)
+        BindCheckBox(CheckBoxNCSlot32, PanelNCSlot92, ContourPlot.GradientLegend.ShowLabels)
         Dim locationItems As String = StringTable.ReadString(138556)
-        BindComboBoxIndex(ComboBoxNCSlot36, locationItems, ContourPlot.GL.Location)
+        BindComboBoxIndex(ComboBoxNCSlot36, locationItems, ContourPlot.GradientLegend.Location)
         Dim orientationItems As String = StringTable.ReadString(138577)
-        BindComboBoxIndex(ComboBoxNCSlot86, orientationItems, ContourPlot.GL.TitleOrientation)
+        BindComboBoxIndex(ComboBoxNCSlot86, orientationItems, ContourPlot.GradientLegend.TitleOrientation)
         ' This reads the same string entry as the legend location list, so the legend, title and
         ' label location combos offer the same items and index meaning.
         Dim titleLocationItems As String = StringTable.ReadString(138556)
-        BindComboBoxIndex(ComboBox5, titleLocationItems, ContourPlot.GL.TitleLocation)
+        BindComboBoxIndex(ComboBox5, titleLocationItems, ContourPlot.GradientLegend.TitleLocation)
         Dim labelLocationItems As String = StringTable.ReadString(138556)
-        BindComboBoxIndex(ComboBox6, labelLocationItems, ContourPlot.GL.LabelLocation)
-        BindSpinBox(SpinBoxNCSlot76, ContourPlot.GL.Width)
-        BindSpinBox(SpinBoxNCSlot64, ContourPlot.GL.LabelNumber)
+        BindComboBoxIndex(ComboBox6, labelLocationItems, ContourPlot.GradientLegend.LabelLocation)
+        BindSpinBox(SpinBoxNCSlot76, ContourPlot.GradientLegend.Width)
+        BindSpinBox(SpinBoxNCSlot64, ContourPlot.GradientLegend.LabelNumber)
         ' This is the same button the frame checkbox enables, so editing this line is only
         ' possible while ShowFrame is on.
-        BindLineGroupsSplitButton(SplitButtonSlot24, ContourPlot.GL.Line)
+        BindLineGroupsSplitButton(SplitButtonSlot24, ContourPlot.GradientLegend.Line)
         Dim gradientTitleItems As String = StringTable.ReadString(138592)
-        BindComboBoxText(ComboBoxNCSlot88, gradientTitleItems, ContourPlot.GL.Title.Text)
+        BindComboBoxText(ComboBoxNCSlot88, gradientTitleItems, ContourPlot.GradientLegend.Title.Text)
 
         BindButton(ButtonNCSlot90)
         BindButton(ButtonNCSlot30)
-        SetTextBoxValue(0, TextBoxNCSlot70, ContourPlot.GL.LabelNumberMin)
+        SetTextBoxValue(0, TextBoxNCSlot70, ContourPlot.GradientLegend.LabelNumberMin)
 
-        SetTextBoxValue(0, TextBoxNCSlot66, ContourPlot.GL.LabelNumberMax)
-        SetTextBoxValue(0, TextBoxNCSlot60, ContourPlot.GL.LabelList)
+        SetTextBoxValue(0, TextBoxNCSlot66, ContourPlot.GradientLegend.LabelNumberMax)
+        SetTextBoxValue(0, TextBoxNCSlot60, ContourPlot.GradientLegend.LabelList)
         ' Only LabelType 0 selects numbered labels, enabling the count panel and locking the list
         ' box. Any other value selects the list option and reverses both.
-        Select Case ContourPlot.GL.LabelType
+        Select Case ContourPlot.GradientLegend.LabelType
             Case 0
                 PanelNCSlot62.Enabled = True
                 RadioButtonNCSlot58.Checked = True
@@ -137,12 +137,12 @@ Partial Public NotInheritable Class ContourPlotFrm
         End Select
 
 
-        BindSpinBox(SpinBoxNCSlot98, ContourPlot.GL.MarginInside)
-        BindSpinBox(SpinBoxNCSlot94, ContourPlot.GL.MarginOutside)
-        BindSpinBox(SpinBox9, ContourPlot.GL.MarginTitle)
-        BindSpinBox(SpinBox7, ContourPlot.GL.TitleRightMargin)
-        BindSpinBox(SpinBox13, ContourPlot.GL.MarginTickLabels)
-        BindSpinBox(SpinBox11, ContourPlot.GL.LabelRightMargin)
+        BindSpinBox(SpinBoxNCSlot98, ContourPlot.GradientLegend.MarginInside)
+        BindSpinBox(SpinBoxNCSlot94, ContourPlot.GradientLegend.MarginOutside)
+        BindSpinBox(SpinBox9, ContourPlot.GradientLegend.MarginTitle)
+        BindSpinBox(SpinBox7, ContourPlot.GradientLegend.TitleRightMargin)
+        BindSpinBox(SpinBox13, ContourPlot.GradientLegend.MarginTickLabels)
+        BindSpinBox(SpinBox11, ContourPlot.GradientLegend.LabelRightMargin)
         BindButton(Button15)
 
         'Titles
@@ -269,7 +269,7 @@ Partial Public NotInheritable Class ContourPlotFrm
         ' Entry 0 of GLab feeds the shared length and width controls, and entry 1 feeds the
         ' per-item custom controls further down. VLab and SLab follow the same split between index
         ' 0 and index 1.
-        BindSpinBox(ContourSpinBox01, ContourPlot.Legend.GLab(0).Length)
+        BindSpinBox(ContourSpinBox01, ContourPlot.Legend.GroupLabels(0).Length)
         Dim widthSourceItems As String = StringTable.ReadString(138879)
         BindComboBoxIndex(ComboBox32, widthSourceItems, ContourPlot.Legend.GLabWidthSource)
         ' A width source of 0 locks the custom-width panel, and any nonzero value unlocks it.
@@ -278,7 +278,7 @@ Partial Public NotInheritable Class ContourPlotFrm
         Else
             PanelTwo2.Enabled = True
         End If
-        BindSpinBox(SpinBoxOne, ContourPlot.Legend.GLab(0).Width)
+        BindSpinBox(SpinBoxOne, ContourPlot.Legend.GroupLabels(0).Width)
 
         If Not _initialized Then
             AddHandler CheckedList03.SelectedIndexChanged, AddressOf LoadLegendGroupSettings
@@ -291,30 +291,30 @@ Partial Public NotInheritable Class ContourPlotFrm
         BindButton(ButtonC)
         BindButton(ButtonB)
 
-        BindCheckBox(ContourCheckBox01, ContourTextBox01, ContourPlot.Legend.GLab(1).CustomLabel)
-        BindCheckBox(ContourCheckBox02, GroupButton13, ContourPlot.Legend.GLab(1).CustomFont)
-        BindCheckBox(ContourCheckBox03, ContourButton02, ContourPlot.Legend.GLab(1).CustomLayout)
-        BindCheckBox(CheckBoxOne, SpinBoxTwo, ContourPlot.Legend.GLab(1).CustomWidth)
-        BindCheckBox(CheckBoxTwo, SpinBoxThree, ContourPlot.Legend.GLab(1).CustomLength)
-        BindCheckBox(GroupCheckBox02, ContourPlot.Legend.GLab(1).NewColumn)
-        BindCheckBox(GroupCheckBox05, GroupSpinBox03, ContourPlot.Legend.GLab(1).ShowVertSpace)
-        BindCheckBox(GroupCheckBox08, Panel04, ContourPlot.Legend.GLab(1).CustomTitle)
+        BindCheckBox(ContourCheckBox01, ContourTextBox01, ContourPlot.Legend.GroupLabels(1).CustomLabel)
+        BindCheckBox(ContourCheckBox02, GroupButton13, ContourPlot.Legend.GroupLabels(1).CustomFont)
+        BindCheckBox(ContourCheckBox03, ContourButton02, ContourPlot.Legend.GroupLabels(1).CustomLayout)
+        BindCheckBox(CheckBoxOne, SpinBoxTwo, ContourPlot.Legend.GroupLabels(1).CustomWidth)
+        BindCheckBox(CheckBoxTwo, SpinBoxThree, ContourPlot.Legend.GroupLabels(1).CustomLength)
+        BindCheckBox(GroupCheckBox02, ContourPlot.Legend.GroupLabels(1).NewColumn)
+        BindCheckBox(GroupCheckBox05, GroupSpinBox03, ContourPlot.Legend.GroupLabels(1).ShowVertSpace)
+        BindCheckBox(GroupCheckBox08, Panel04, ContourPlot.Legend.GroupLabels(1).CustomTitle)
 
-        SetTextBoxValue(1, ContourTextBox01, ContourPlot.Legend.GLab(1).TxT.Text)
+        SetTextBoxValue(1, ContourTextBox01, ContourPlot.Legend.GroupLabels(1).TxT.Text)
         BindButton(GroupButton13)
         BindButton(ContourButton02)
-        BindSpinBox(SpinBoxTwo, ContourPlot.Legend.GLab(1).Width)
-        BindSpinBox(SpinBoxThree, ContourPlot.Legend.GLab(1).Length)
-        BindSpinBox(GroupSpinBox03, ContourPlot.Legend.GLab(1).VerticalSpace)
-        SetTextBoxValue(1, TextBox01, ContourPlot.Legend.GLab(1).Title.Text)
+        BindSpinBox(SpinBoxTwo, ContourPlot.Legend.GroupLabels(1).Width)
+        BindSpinBox(SpinBoxThree, ContourPlot.Legend.GroupLabels(1).Length)
+        BindSpinBox(GroupSpinBox03, ContourPlot.Legend.GroupLabels(1).VerticalSpace)
+        SetTextBoxValue(1, TextBox01, ContourPlot.Legend.GroupLabels(1).Title.Text)
 
         BindButton(GroupButton04)
         BindButton(GroupButton03)
 
         'Legend Title
-        BindCheckBox(CheckBoxThree2, PanelSix, PanelFour2, ContourPlot.Legend.TLab(0).Show)
+        BindCheckBox(CheckBoxThree2, PanelSix, PanelFour2, ContourPlot.Legend.TextLabels(0).Show)
         Dim legendTitleItems As String = StringTable.ReadString(138924)
-        BindComboBoxText(ComboBoxNCSlot02, legendTitleItems, ContourPlot.Legend.TLab(0).TxT.Text)
+        BindComboBoxText(ComboBoxNCSlot02, legendTitleItems, ContourPlot.Legend.TextLabels(0).TxT.Text)
         BindButton(ButtonSeven2)
         BindButton(ButtonSix2)
         Dim titleColorItems As String = StringTable.ReadString(138991)
@@ -323,7 +323,7 @@ Partial Public NotInheritable Class ContourPlotFrm
         Dim titleSquareItems As String = StringTable.ReadString(60753)
         Dim titleSymbolSizeItems As String = StringTable.ReadString(139036)
         BindComboBoxIndex(ComboBoxOne, titleSymbolSizeItems, ContourPlot.Legend.TLabUseActualSymSize)
-        BindSpinBox(SpinBoxFour, ContourPlot.Legend.TLab(0).SymbolSize)
+        BindSpinBox(SpinBoxFour, ContourPlot.Legend.TextLabels(0).SymbolSize)
         BindComboBoxIndex(ComboBoxTwo, titleSquareItems, ContourPlot.Legend.TLabDisplayAsSquares)
 
         BindButton(ContourButton05)
@@ -344,8 +344,8 @@ Partial Public NotInheritable Class ContourPlotFrm
             ContourPanel11.Enabled = True
         End If
 
-        BindSpinBox(ContourSpinBox04, ContourPlot.Legend.VLab(0).Width)
-        BindSpinBox(ContourSpinBox05, ContourPlot.Legend.VLab(0).Length)
+        BindSpinBox(ContourSpinBox04, ContourPlot.Legend.ValueLabels2(0).Width)
+        BindSpinBox(ContourSpinBox05, ContourPlot.Legend.ValueLabels2(0).Length)
         If Not _initialized Then
             AddHandler CheckedList02.SelectedIndexChanged, AddressOf LoadVerticalLabelSettings
             AddHandler CheckedList02.ItemCheck, AddressOf OnItemCheckChanged
@@ -354,28 +354,28 @@ Partial Public NotInheritable Class ContourPlotFrm
         PopulateLegendLabelList(0)
 
         ContourPanel09.Enabled = False
-        SetTextBoxValue(1, TextBox1, ContourPlot.Legend.VLab(1).TxT.Text)
-        BindCheckBox(ContourCheckBox07, ContourButton09, ContourPlot.Legend.VLab(1).CustomFont)
-        BindCheckBox(ContourCheckBox06, ContourButton08, ContourPlot.Legend.VLab(1).CustomLayout)
+        SetTextBoxValue(1, TextBox1, ContourPlot.Legend.ValueLabels2(1).TxT.Text)
+        BindCheckBox(ContourCheckBox07, ContourButton09, ContourPlot.Legend.ValueLabels2(1).CustomFont)
+        BindCheckBox(ContourCheckBox06, ContourButton08, ContourPlot.Legend.ValueLabels2(1).CustomLayout)
 
-        BindCheckBox(ContourCheckBox05, ContourSpinBox03, ContourPlot.Legend.VLab(1).CustomWidth)
-        BindCheckBox(ContourCheckBox04, ContourSpinBox02, ContourPlot.Legend.VLab(1).CustomLength)
+        BindCheckBox(ContourCheckBox05, ContourSpinBox03, ContourPlot.Legend.ValueLabels2(1).CustomWidth)
+        BindCheckBox(ContourCheckBox04, ContourSpinBox02, ContourPlot.Legend.ValueLabels2(1).CustomLength)
 
-        BindCheckBox(CheckBox4, ContourPlot.Legend.VLab(1).NewColumn)
+        BindCheckBox(CheckBox4, ContourPlot.Legend.ValueLabels2(1).NewColumn)
 
-        BindCheckBox(VariableCheckBox06, VariableSpinBox04, ContourPlot.Legend.VLab(1).ShowVertSpace)
+        BindCheckBox(VariableCheckBox06, VariableSpinBox04, ContourPlot.Legend.ValueLabels2(1).ShowVertSpace)
 
-        BindCheckBox(VariableCheckBox09, Panel05, ContourPlot.Legend.VLab(1).CustomTitle)
+        BindCheckBox(VariableCheckBox09, Panel05, ContourPlot.Legend.ValueLabels2(1).CustomTitle)
 
         'Subset Label
         BindButton(ContourButton09)
         BindButton(ContourButton08)
 
-        BindSpinBox(ContourSpinBox03, ContourPlot.Legend.VLab(1).Width)
-        BindSpinBox(ContourSpinBox02, ContourPlot.Legend.VLab(1).Length)
-        BindSpinBox(VariableSpinBox04, ContourPlot.Legend.VLab(1).VerticalSpace)
+        BindSpinBox(ContourSpinBox03, ContourPlot.Legend.ValueLabels2(1).Width)
+        BindSpinBox(ContourSpinBox02, ContourPlot.Legend.ValueLabels2(1).Length)
+        BindSpinBox(VariableSpinBox04, ContourPlot.Legend.ValueLabels2(1).VerticalSpace)
 
-        SetTextBoxValue(1, TextBox02, ContourPlot.Legend.VLab(1).Title.Text)
+        SetTextBoxValue(1, TextBox02, ContourPlot.Legend.ValueLabels2(1).Title.Text)
         BindButton(VariableButton06)
         BindButton(VariableButton05)
         BindButton(ContourButton07)
@@ -388,7 +388,7 @@ Partial Public NotInheritable Class ContourPlotFrm
         Dim symbolSquareItems As String = StringTable.ReadString(60919)
         Dim symbolSizeItems As String = StringTable.ReadString(139036)
         BindComboBoxIndex(SymbolComboBox02, symbolSizeItems, ContourPlot.Legend.SLabUseActualSymSize)
-        BindSpinBox(SymbolSpinBox01, ContourPlot.Legend.SLab(0).SymbolSize)
+        BindSpinBox(SymbolSpinBox01, ContourPlot.Legend.SymbolLabels(0).SymbolSize)
         BindComboBoxIndex(SymbolComboBox01, symbolSquareItems, ContourPlot.Legend.SLabDisplayAsSquares)
         If Not _initialized Then
             AddHandler CheckedList01.SelectedIndexChanged, AddressOf LoadSymbolLabelSettings
@@ -400,23 +400,23 @@ Partial Public NotInheritable Class ContourPlotFrm
         Panel24.Enabled = False
 
         'Subset Label
-        SetTextBoxValue(1, TextBox2, ContourPlot.Legend.SLab(1).TxT.Text)
-        BindCheckBox(SymbolCheckBox22, Button24, ContourPlot.Legend.SLab(1).CustomFont)
-        BindCheckBox(SymbolCheckBox12, SymbolButton12, ContourPlot.Legend.SLab(1).CustomLayout)
+        SetTextBoxValue(1, TextBox2, ContourPlot.Legend.SymbolLabels(1).TxT.Text)
+        BindCheckBox(SymbolCheckBox22, Button24, ContourPlot.Legend.SymbolLabels(1).CustomFont)
+        BindCheckBox(SymbolCheckBox12, SymbolButton12, ContourPlot.Legend.SymbolLabels(1).CustomLayout)
 
-        BindCheckBox(SymbolCheckBox01, Panel82, ContourPlot.Legend.SLab(1).CustomSize)
+        BindCheckBox(SymbolCheckBox01, Panel82, ContourPlot.Legend.SymbolLabels(1).CustomSize)
 
-        BindCheckBox(CheckBox5, ContourPlot.Legend.SLab(1).NewColumn)
+        BindCheckBox(CheckBox5, ContourPlot.Legend.SymbolLabels(1).NewColumn)
 
-        BindCheckBox(SymbolCheckBox07, SymbolSpinBox05, ContourPlot.Legend.SLab(1).ShowVertSpace)
+        BindCheckBox(SymbolCheckBox07, SymbolSpinBox05, ContourPlot.Legend.SymbolLabels(1).ShowVertSpace)
 
-        BindCheckBox(SymbolCheckBox10, Panel06, ContourPlot.Legend.SLab(1).CustomTitle)
+        BindCheckBox(SymbolCheckBox10, Panel06, ContourPlot.Legend.SymbolLabels(1).CustomTitle)
 
         BindButton(Button24)
         BindButton(SymbolButton12)
-        BindSpinBox(SymbolSpinBox11, ContourPlot.Legend.SLab(1).SymbolSize)
-        BindSpinBox(SymbolSpinBox05, ContourPlot.Legend.SLab(1).VerticalSpace)
-        SetTextBoxValue(1, TextBox03, ContourPlot.Legend.SLab(1).Title.Text)
+        BindSpinBox(SymbolSpinBox11, ContourPlot.Legend.SymbolLabels(1).SymbolSize)
+        BindSpinBox(SymbolSpinBox05, ContourPlot.Legend.SymbolLabels(1).VerticalSpace)
+        SetTextBoxValue(1, TextBox03, ContourPlot.Legend.SymbolLabels(1).Title.Text)
         BindButton(SymbolButton08)
         BindButton(SymbolButton07)
 
@@ -570,23 +570,23 @@ Partial Public NotInheritable Class ContourPlotFrm
         BindComboBoxText(ComboBoxN, gridLineItems, ContourPlot.GridLine2(1).Txt)
 
         'Background Fill
-        BindCheckBox(LabelsCheckBox, FooterPanel, ContourPlot.PD.ShowBackgroundFill)
+        BindCheckBox(LabelsCheckBox, FooterPanel, ContourPlot.PlotData.ShowBackgroundFill)
 
-        BindFillSplitButton(SplitButton022, ContourPlot.PD.BackgroundFill)
-        BindSpinBox(SpinBoxNc02, ContourPlot.PD.BackgroundTransparency)
-        BindCheckBox(GridCheckBox, RunSplitButton, ContourPlot.PD.ShowBackgroundFrame)
-        BindLineGroupsSplitButton(RunSplitButton, ContourPlot.PD.BackgroundFrame)
+        BindFillSplitButton(SplitButton022, ContourPlot.PlotData.BackgroundFill)
+        BindSpinBox(SpinBoxNc02, ContourPlot.PlotData.BackgroundTransparency)
+        BindCheckBox(GridCheckBox, RunSplitButton, ContourPlot.PlotData.ShowBackgroundFrame)
+        BindLineGroupsSplitButton(RunSplitButton, ContourPlot.PlotData.BackgroundFrame)
 
         'Interior Shaded
-        BindCheckBox(SmoothCheckBox, LegendPanel, ContourPlot.PD.ShowInteriorFill)
-        BindFillSplitButton(SplitButton01, ContourPlot.PD.InteriorFill)
-        BindSpinBox(SpinBoxNc01, ContourPlot.PD.InteriorTransparency)
-        BindSpinBox(SpinBox04, ContourPlot.PD.DataHeight)
-        BindSpinBox(SpinBox03, ContourPlot.PD.DataWidth)
-        BindSpinBox(SpinBox12, ContourPlot.PD.Margin(2))
-        BindSpinBox(SpinBox23, ContourPlot.PD.Margin(3))
-        BindSpinBox(SpinBox4, ContourPlot.PD.Margin(0))
-        BindSpinBox(SpinBox33, ContourPlot.PD.Margin(1))
+        BindCheckBox(SmoothCheckBox, LegendPanel, ContourPlot.PlotData.ShowInteriorFill)
+        BindFillSplitButton(SplitButton01, ContourPlot.PlotData.InteriorFill)
+        BindSpinBox(SpinBoxNc01, ContourPlot.PlotData.InteriorTransparency)
+        BindSpinBox(SpinBox04, ContourPlot.PlotData.DataHeight)
+        BindSpinBox(SpinBox03, ContourPlot.PlotData.DataWidth)
+        BindSpinBox(SpinBox12, ContourPlot.PlotData.Margin(2))
+        BindSpinBox(SpinBox23, ContourPlot.PlotData.Margin(3))
+        BindSpinBox(SpinBox4, ContourPlot.PlotData.Margin(0))
+        BindSpinBox(SpinBox33, ContourPlot.PlotData.Margin(1))
         BindButton(ButtonJ)
         BindButton(ButtonI)
         BindButton(ButtonL)
@@ -659,17 +659,17 @@ Partial Public NotInheritable Class ContourPlotFrm
         PopulateCommentList(0)
 
         'extra line screen stuff
-        BindSpinBox(SpinBox, ContourPlot.Ex.NumPoints)
+        BindSpinBox(SpinBox, ContourPlot.DataLimits.NumPoints)
         Dim rangeItems As String = StringTable.ReadString(139201)
-        BindComboBoxText(ComboBoxR, rangeItems, CStr(ContourPlot.Ex.XMin))
-        BindComboBoxText(ComboBoxQ, rangeItems, CStr(ContourPlot.Ex.XMax))
-        BindComboBoxText(LevelComboBox, rangeItems, CStr(ContourPlot.Ex.YMin))
-        BindComboBoxText(UnitComboBox, rangeItems, CStr(ContourPlot.Ex.YMax))
-        BindComboBoxText(ComboBoxFive, rangeItems, CStr(ContourPlot.Ex.ZMin))
-        BindComboBoxText(ComboBoxFour, rangeItems, CStr(ContourPlot.Ex.ZMax))
-        BindCheckBox(CheckBoxA, ContourPlot.Ex.XIntsOnly)
-        BindCheckBox(CheckBoxB, ContourPlot.Ex.YIntsOnly)
-        BindCheckBox(CheckBoxFour, ContourPlot.Ex.ZIntsOnly)
+        BindComboBoxText(ComboBoxR, rangeItems, CStr(ContourPlot.DataLimits.XMin))
+        BindComboBoxText(ComboBoxQ, rangeItems, CStr(ContourPlot.DataLimits.XMax))
+        BindComboBoxText(LevelComboBox, rangeItems, CStr(ContourPlot.DataLimits.YMin))
+        BindComboBoxText(UnitComboBox, rangeItems, CStr(ContourPlot.DataLimits.YMax))
+        BindComboBoxText(ComboBoxFive, rangeItems, CStr(ContourPlot.DataLimits.ZMin))
+        BindComboBoxText(ComboBoxFour, rangeItems, CStr(ContourPlot.DataLimits.ZMax))
+        BindCheckBox(CheckBoxA, ContourPlot.DataLimits.XIntsOnly)
+        BindCheckBox(CheckBoxB, ContourPlot.DataLimits.YIntsOnly)
+        BindCheckBox(CheckBoxFour, ContourPlot.DataLimits.ZIntsOnly)
 
         BindButton(ExportButton)
 

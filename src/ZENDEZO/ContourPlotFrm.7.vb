@@ -113,113 +113,113 @@ Partial Class ContourPlotFrm
             Case Button02.Name
                 OperationCode = 1
                 cbutton2 = Button02
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Labs.Title1(2), StringTable.ReadString(48287), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Labs.Title1(2), StringTable.ReadString(48287), FormType)
                 Button02 = DirectCast(cbutton2, ButtonNC)
             Case Button04.Name
                 OperationCode = 2
                 cbutton2 = Button04
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Labs.Title2(2), StringTable.ReadString(48354), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Labs.Title2(2), StringTable.ReadString(48354), FormType)
                 Button04 = DirectCast(cbutton2, ButtonNC)
             Case Button05.Name
                 OperationCode = 3
                 cbutton2 = Button05
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Labs.Title1(3), StringTable.ReadString(48421), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Labs.Title1(3), StringTable.ReadString(48421), FormType)
                 Button05 = DirectCast(cbutton2, ButtonNC)
             Case Button03.Name
                 OperationCode = 4
                 cbutton2 = Button03
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Labs.Title2(3), StringTable.ReadString(48494), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Labs.Title2(3), StringTable.ReadString(48494), FormType)
                 Button03 = DirectCast(cbutton2, ButtonNC)
             Case Button11.Name
                 OperationCode = 5
                 cbutton2 = Button11
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Labs.Title1(0), StringTable.ReadString(48567), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Labs.Title1(0), StringTable.ReadString(48567), FormType)
                 Call SetButton11(DirectCast(cbutton2, ButtonNC))
             Case Button9.Name
                 OperationCode = 6
                 cbutton2 = Button9
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Labs.Title2(0), StringTable.ReadString(48636), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Labs.Title2(0), StringTable.ReadString(48636), FormType)
                 Call SetButton9(DirectCast(cbutton2, ButtonNC))
             Case Button7.Name
                 OperationCode = 7
                 cbutton2 = Button7
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Labs.Title1(1), StringTable.ReadString(48705), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Labs.Title1(1), StringTable.ReadString(48705), FormType)
                 Call SetButton7(DirectCast(cbutton2, ButtonNC))
             Case Button5.Name
                 OperationCode = 8
                 cbutton2 = Button5
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Labs.Title2(1), StringTable.ReadString(48776), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Labs.Title2(1), StringTable.ReadString(48776), FormType)
                 Call SetButton52(DirectCast(cbutton2, ButtonNC))
             Case Button01.Name
                 OperationCode = 9
                 cbutton2 = Button01
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.Label, StringTable.ReadString(48847), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Legend.Label, StringTable.ReadString(48847), FormType)
                 Button01 = DirectCast(cbutton2, ButtonNC)
             Case Button02().Name
                 OperationCode = 34
                 cbutton2 = Button02()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.Label2, StringTable.ReadString(48910), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Legend.Label2, StringTable.ReadString(48910), FormType)
                 Button02 = DirectCast(cbutton2, ButtonNC)
             Case Button12.Name
                 OperationCode = 10
                 cbutton2 = Button12
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Axis(0).Ref.Label, StringTable.ReadString(48973), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Axis(0).Ref.Label, StringTable.ReadString(48973), FormType)
                 Button12 = DirectCast(cbutton2, ButtonNC)
             Case ButtonFifteen.Name
                 OperationCode = 11
                 cbutton2 = ButtonFifteen
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Axis(1).Ref.Label, StringTable.ReadString(49048), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Axis(1).Ref.Label, StringTable.ReadString(49048), FormType)
                 Call SetButtonFifteen(DirectCast(cbutton2, ButtonNC))
             Case ButtonSeventeen.Name
                 OperationCode = 12
                 cbutton2 = ButtonSeventeen
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Axis(2).Ref.Label, StringTable.ReadString(49125), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Axis(2).Ref.Label, StringTable.ReadString(49125), FormType)
                 Call SetButtonSeventeen(DirectCast(cbutton2, ButtonNC))
             Case Button13.Name
                 OperationCode = 13
                 cbutton2 = Button13
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Axis(3).Ref.Label, StringTable.ReadString(49198), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Axis(3).Ref.Label, StringTable.ReadString(49198), FormType)
                 Button13 = DirectCast(cbutton2, ButtonNC)
             Case Button06.Name
                 OperationCode = 14
                 cbutton2 = Button06
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Axis(0).Label, StringTable.ReadString(49277), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Axis(0).Label, StringTable.ReadString(49277), FormType)
                 Button06 = DirectCast(cbutton2, ButtonNC)
             Case ButtonThirteen.Name
                 OperationCode = 15
                 cbutton2 = ButtonThirteen
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Axis(1).Label, StringTable.ReadString(49352), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Axis(1).Label, StringTable.ReadString(49352), FormType)
                 Call SetButtonThirteen(DirectCast(cbutton2, ButtonNC))
             Case Button07.Name
                 OperationCode = 16
                 cbutton2 = Button07
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Axis(2).Label, StringTable.ReadString(49429), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Axis(2).Label, StringTable.ReadString(49429), FormType)
                 Button07 = DirectCast(cbutton2, ButtonNC)
             Case ButtonEleven.Name
                 OperationCode = 17
                 cbutton2 = ButtonEleven
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Axis(3).Label, StringTable.ReadString(49502), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Axis(3).Label, StringTable.ReadString(49502), FormType)
                 Call SetButtonEleven(DirectCast(cbutton2, ButtonNC))
             Case ContourButton01.Name
                 OperationCode = 18
                 cbutton2 = ContourButton01
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.GLab(0).TxT, StringTable.ReadString(49581), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), FormType)
                 ContourButton01 = DirectCast(cbutton2, ButtonNC)
             Case ContourButton03.Name
                 OperationCode = 19
-                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), ContourPlot.Legend.GLab(0).TxT, FormType)
+                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), ContourPlot.Legend.GroupLabels(0).TxT, FormType)
             Case ContourButton02.Name
                 OperationCode = 20
                 ' GroupOrder turns the checked-list row into a GLab index: row k reads
                 ' GroupOrder(k + 1). With no row selected, SelectedIndex is -1, so GroupOrder(0)
                 ' is read. GLab(0) has its own buttons above.
                 i = ContourPlot.Legend.GroupOrder(CheckedList03().SelectedIndex + 1)
-                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & i.ToString & StringTable.ReadString(49740), ContourPlot.Legend.GLab(i).TxT, FormType)
+                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & i.ToString & StringTable.ReadString(49740), ContourPlot.Legend.GroupLabels(i).TxT, FormType)
             Case Button13.Name
                 OperationCode = 21
                 j = ContourPlot.Legend.GroupOrder(CheckedList03().SelectedIndex + 1)
                 cbutton2 = Button13
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.GLab(j).TxT, StringTable.ReadString(49713) & j.ToString & StringTable.ReadString(49767), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Legend.GroupLabels(j).TxT, StringTable.ReadString(49713) & j.ToString & StringTable.ReadString(49767), FormType)
                 Call SetButton1(DirectCast(cbutton2, ButtonNC))
             Case ButtonFive2.Name
                 OperationCode = 22
@@ -227,15 +227,15 @@ Partial Class ContourPlotFrm
             Case ButtonSeven2.Name
                 OperationCode = 23
                 cbutton2 = ButtonSeven2
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.TLab(0).TxT, StringTable.ReadString(137453), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Legend.TextLabels(0).TxT, StringTable.ReadString(137453), FormType)
                 Call SetButtonSeven2(DirectCast(cbutton2, ButtonNC))
             Case ButtonSix2.Name
                 OperationCode = 24
-                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(137554), ContourPlot.Legend.TLab(0).TxT, FormType)
+                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(137554), ContourPlot.Legend.TextLabels(0).TxT, FormType)
             Case ContourButton05.Name
                 OperationCode = 26
                 cbutton2 = ContourButton05
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.VLab(0).TxT, StringTable.ReadString(49932), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), FormType)
                 ContourButton05 = DirectCast(cbutton2, ButtonNC)
             Case ContourButton09.Name
                 OperationCode = 27
@@ -243,19 +243,19 @@ Partial Class ContourPlotFrm
                 ' CheckedList02.
                 m = _vLabOrder(CheckedList02().SelectedIndex + 1)
                 cbutton2 = ContourButton09
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.VLab(m).TxT, StringTable.ReadString(50023) & m.ToString & StringTable.ReadString(49767), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Legend.ValueLabels2(m).TxT, StringTable.ReadString(50023) & m.ToString & StringTable.ReadString(49767), FormType)
                 ContourButton09 = DirectCast(cbutton2, ButtonNC)
             Case ContourButton04.Name
                 OperationCode = 28
-                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), ContourPlot.Legend.VLab(0).TxT, FormType)
+                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), ContourPlot.Legend.ValueLabels2(0).TxT, FormType)
             Case ContourButton08.Name
                 OperationCode = 29
                 n = _vLabOrder(CheckedList02().SelectedIndex + 1)
-                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & n.ToString & StringTable.ReadString(49740), ContourPlot.Legend.VLab(n).TxT, FormType)
+                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & n.ToString & StringTable.ReadString(49740), ContourPlot.Legend.ValueLabels2(n).TxT, FormType)
             Case ContourButton07.Name
                 OperationCode = 30
                 cbutton2 = ContourButton07
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.SLab(0).TxT, StringTable.ReadString(50121), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), FormType)
                 ContourButton07 = DirectCast(cbutton2, ButtonNC)
             Case Button24.Name
                 OperationCode = 31
@@ -263,45 +263,45 @@ Partial Class ContourPlotFrm
                 ' CheckedList01.
                 o = _sLabOrder(CheckedList01().SelectedIndex + 1)
                 cbutton2 = Button24
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.SLab(o).TxT, StringTable.ReadString(50216) & o.ToString & StringTable.ReadString(49767), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Legend.SymbolLabels(o).TxT, StringTable.ReadString(50216) & o.ToString & StringTable.ReadString(49767), FormType)
                 Call SetButton2(DirectCast(cbutton2, ButtonNC))
             Case ContourButton06.Name
                 OperationCode = 32
-                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), ContourPlot.Legend.SLab(0).TxT, FormType)
+                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), ContourPlot.Legend.SymbolLabels(0).TxT, FormType)
             Case Button12.Name
                 OperationCode = 33
                 r = _sLabOrder(CheckedList01().SelectedIndex + 1)
-                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & r.ToString & StringTable.ReadString(49740), ContourPlot.Legend.SLab(r).TxT, FormType)
+                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & r.ToString & StringTable.ReadString(49740), ContourPlot.Legend.SymbolLabels(r).TxT, FormType)
             Case Button04().Name
                 OperationCode = 35
                 x = ContourPlot.Legend.GroupOrder(CheckedList03().SelectedIndex + 1)
                 cbutton2 = Button04()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.GLab(x).Title, StringTable.ReadString(50322), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Legend.GroupLabels(x).Title, StringTable.ReadString(50322), FormType)
                 Button04 = DirectCast(cbutton2, ButtonNC)
             Case Button03().Name
                 OperationCode = 36
                 y = ContourPlot.Legend.GroupOrder(CheckedList03().SelectedIndex + 1)
-                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & y.ToString & StringTable.ReadString(50403), ContourPlot.Legend.GLab(y).Title, FormType)
+                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & y.ToString & StringTable.ReadString(50403), ContourPlot.Legend.GroupLabels(y).Title, FormType)
             Case Button06().Name
                 OperationCode = 39
                 vIdx = _vLabOrder(CheckedList02().SelectedIndex + 1)
                 cbutton2 = Button06()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.VLab(vIdx).Title, StringTable.ReadString(50526), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Legend.ValueLabels2(vIdx).Title, StringTable.ReadString(50526), FormType)
                 Button06 = DirectCast(cbutton2, ButtonNC)
             Case Button05().Name
                 OperationCode = 40
                 vIdx2 = _vLabOrder(CheckedList02().SelectedIndex + 1)
-                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) & vIdx2.ToString & StringTable.ReadString(50403), ContourPlot.Legend.VLab(vIdx2).Title, FormType)
+                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) & vIdx2.ToString & StringTable.ReadString(50403), ContourPlot.Legend.ValueLabels2(vIdx2).Title, FormType)
             Case Button08().Name
                 OperationCode = 41
                 sIdx = _sLabOrder(CheckedList01().SelectedIndex + 1)
                 cbutton2 = Button06()
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Legend.SLab(sIdx).Title, StringTable.ReadString(50526), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Legend.SymbolLabels(sIdx).Title, StringTable.ReadString(50526), FormType)
                 Button06 = DirectCast(cbutton2, ButtonNC)
             Case Button07().Name
                 OperationCode = 42
                 sIdx2 = _sLabOrder(CheckedList01().SelectedIndex + 1)
-                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & sIdx2.ToString & StringTable.ReadString(50403), ContourPlot.Legend.SLab(sIdx2).Title, FormType)
+                Call AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & sIdx2.ToString & StringTable.ReadString(50403), ContourPlot.Legend.SymbolLabels(sIdx2).Title, FormType)
             Case Button10.Name
                 OperationCode = 201
                 iType2 = 0
@@ -363,7 +363,7 @@ Partial Class ContourPlotFrm
             Case Button49.Name
                 OperationCode = 213
                 cbutton2 = Button49
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.ContourValLabs.RefVals(0).RefValTxt, StringTable.ReadString(137625), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.ContourValLabs.RefVals(0).RefValTxt, StringTable.ReadString(137625), FormType)
                 Button49 = DirectCast(cbutton2, ButtonNC)
             Case Button48.Name
                 OperationCode = 215
@@ -409,21 +409,21 @@ Partial Class ContourPlotFrm
                 OperationCode = 321
                 cbutton2 = Button4
                 ' Comment rows map to Comments(row + 1).
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.Labs.Comments(CheckedList06().SelectedIndex + 1), StringTable.ReadString(51897), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.Labs.Comments(CheckedList06().SelectedIndex + 1), StringTable.ReadString(51897), FormType)
                 Call SetButton43(DirectCast(cbutton2, ButtonNC))
             Case ButtonNCSlot90.Name
                 OperationCode = 330
                 cbutton2 = ButtonNCSlot90
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.GL.Title, StringTable.ReadString(137730), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.GradientLegend.Title, StringTable.ReadString(137730), FormType)
                 Call SetButtonNCSlot91(DirectCast(cbutton2, ButtonNC))
             Case ButtonNCSlot30.Name
                 OperationCode = 331
                 cbutton2 = ButtonNCSlot30
-                Call AxisHelper.EditButtonText(cbutton2, ContourPlot.GL.Label, StringTable.ReadString(137817), FormType)
+                Call AxisHelper.EditTextFormat(cbutton2, ContourPlot.GradientLegend.Label, StringTable.ReadString(137817), FormType)
                 Call SetButtonNCSlot31(DirectCast(cbutton2, ButtonNC))
             Case Button15.Name
                 OperationCode = 332
-                Call AxisHelper.EditNumberFormat(StringTable.ReadString(137904), ContourPlot.GL.LabelFormat, FormType)
+                Call AxisHelper.EditNumberFormat(StringTable.ReadString(137904), ContourPlot.GradientLegend.LabelFormat, FormType)
             Case Button41.Name
                 OperationCode = 601
                 Call AxisHelper.ShowLineFormDialog(StringTable.ReadString(137959), ContourPlot.ContourLines.Line, ContourPlot.ContourLines.LineAddEnds, FormType)
@@ -439,10 +439,10 @@ Partial Class ContourPlotFrm
                 ' line.
                 With ContourPlot.Line(ContourPlot.NumLines)
                     .Active = 1
-                    .X1 = CStr(ContourPlot.Axis(2).Ref.Minimum)
-                    .X2 = CStr(ContourPlot.Axis(2).Ref.Maximum)
-                    .Y1 = CStr(ContourPlot.Axis(0).Ref.Minimum)
-                    .Y2 = CStr(ContourPlot.Axis(0).Ref.Maximum)
+                    .X12 = CStr(ContourPlot.Axis(2).Ref.Minimum)
+                    .X22 = CStr(ContourPlot.Axis(2).Ref.Maximum)
+                    .Y12 = CStr(ContourPlot.Axis(0).Ref.Minimum)
+                    .Y22 = CStr(ContourPlot.Axis(0).Ref.Maximum)
                     .Line = CType(ContourPlot.Line(ContourPlot.NumLines - 1).Line.Clone(), LegendStructures.LineGroupsStructure)
                 End With
                 ' Every VLab entry is copied into SortRows before VLab is re-dimensioned without
@@ -452,7 +452,7 @@ Partial Class ContourPlotFrm
                 cmVLines = ContourPlot.Legend.NumVLab
                 ReDim SortRows(cmVLines)
                 For ii = 0 To ContourPlot.Legend.NumVLab
-                    SortRows(ii) = CType(ContourPlot.Legend.VLab(ii).Clone(), LegendStructures.LegendGroupType)
+                    SortRows(ii) = CType(ContourPlot.Legend.ValueLabels2(ii).Clone(), LegendStructures.LegendGroupType)
                 Next ii
                 ' Legend layout after the add: entries 0..NumLines-1 keep their positions, entry
                 ' NumLines is newly configured for the added line, and the extra-line entries move
@@ -461,22 +461,22 @@ Partial Class ContourPlotFrm
                 ContourPlot.Legend.NumVLab = ContourPlot.NumLines + ContourPlot.NumExtraLines
                 ' This is re-dimensioned without Preserve, so every entry is rebuilt from SortRows
                 ' below.
-                ReDim ContourPlot.Legend.VLab(ContourPlot.Legend.NumVLab)
+                ReDim ContourPlot.Legend.ValueLabels2(ContourPlot.Legend.NumVLab)
                 cnt = 0
                 For jj = 0 To ContourPlot.NumLines
                     If jj < ContourPlot.NumLines Then
-                        ContourPlot.Legend.VLab(jj) = CType(SortRows(jj).Clone(), LegendStructures.LegendGroupType)
+                        ContourPlot.Legend.ValueLabels2(jj) = CType(SortRows(jj).Clone(), LegendStructures.LegendGroupType)
                     Else
                         ' Only the index equal to NumLines reaches this branch. It gets a fresh
                         ' legend group built with first argument 3 and number NumLines.
-                        PlotRenderer3.ConfigureLegendGroup(3, ContourPlot.NumLines, ContourPlot.Legend.VLab(jj))
+                        PlotRenderer3.ConfigureLegendGroup(3, ContourPlot.NumLines, ContourPlot.Legend.ValueLabels2(jj))
                     End If
                     cnt = cnt + 1
                 Next jj
                 ' The extras start right after the new line. Extra kk lands at NumLines + kk and
                 ' comes from the old slot NumLines + kk - 1.
                 For kk = 1 To ContourPlot.NumExtraLines
-                    ContourPlot.Legend.VLab(kk + ContourPlot.NumLines) = CType(SortRows(kk + ContourPlot.NumLines - 1).Clone(), LegendStructures.LegendGroupType)
+                    ContourPlot.Legend.ValueLabels2(kk + ContourPlot.NumLines) = CType(SortRows(kk + ContourPlot.NumLines - 1).Clone(), LegendStructures.LegendGroupType)
                 Next kk
                 ' Lists map row k to array index k + 1, so the new Line(NumLines) sits at row
                 ' NumLines - 1.
@@ -489,7 +489,7 @@ Partial Class ContourPlotFrm
                     ' The same index is removed from Line and from VLab so each line keeps its
                     ' legend entry. The guard skips the delete when NumLines is 1 or less.
                     Call PlotFormFactory.RemoveArrayItem(ContourPlot.NumLines, jin, ContourPlot.Line)
-                    Call PlotFormFactory.RemoveArrayItem(ContourPlot.Legend.NumVLab, jin, ContourPlot.Legend.VLab)
+                    Call PlotFormFactory.RemoveArrayItem(ContourPlot.Legend.NumVLab, jin, ContourPlot.Legend.ValueLabels2)
                     Call PopulateLineList(ContourPlot.NumLines - 1)
                     Call PopulateLegendLabelList(ContourPlot.NumLines - 1)
                 End If
@@ -539,8 +539,8 @@ Partial Class ContourPlotFrm
                 ' The legend keeps one SLab per reference. NumSLab follows NumRefs, and the new
                 ' SLab is configured with first argument 4 and the new reference number.
                 ContourPlot.Legend.NumSLab = ContourPlot.ExtraSymbols.NumRefs
-                ReDim Preserve ContourPlot.Legend.SLab(ContourPlot.ExtraSymbols.NumRefs)
-                PlotRenderer3.ConfigureLegendGroup(4, ContourPlot.ExtraSymbols.NumRefs, ContourPlot.Legend.SLab(ContourPlot.ExtraSymbols.NumRefs))
+                ReDim Preserve ContourPlot.Legend.SymbolLabels(ContourPlot.ExtraSymbols.NumRefs)
+                PlotRenderer3.ConfigureLegendGroup(4, ContourPlot.ExtraSymbols.NumRefs, ContourPlot.Legend.SymbolLabels(ContourPlot.ExtraSymbols.NumRefs))
                 Call PopulateSymbolGroupList(jst)
                 Call PopulateRefSymbolList(ContourPlot.ExtraSymbols.NumRefs)
             Case ButtonG.Name
@@ -561,7 +561,7 @@ Partial Class ContourPlotFrm
                     Call PlotFormFactory.RemoveArrayItem(ContourPlot.ExtraSymbols.NumGroups, jstart, ContourPlot.ExtraSymbols.Group)
                     Call PlotFormFactory.RemoveArrayItem(ContourPlot.ExtraSymbols.NumRefs, jstart, ContourPlot.ExtraSymbols.Ref)
                     Call PlotFormFactory.RemoveArrayItem(NumberOfGroups, jstart, ContourPlot.ExtraSymbols.Value)
-                    Call PlotFormFactory.RemoveArrayItem(ContourPlot.Legend.NumSLab, jstart, ContourPlot.Legend.SLab)
+                    Call PlotFormFactory.RemoveArrayItem(ContourPlot.Legend.NumSLab, jstart, ContourPlot.Legend.SymbolLabels)
                     Call PopulateSymbolGroupList(jinstart)
                     Call PopulateRefSymbolList(jinstart)
                 End If

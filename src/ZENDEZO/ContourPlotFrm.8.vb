@@ -19,7 +19,7 @@ Partial Public NotInheritable Class ContourPlotFrm
             ' Boxes are matched by Name, so control names must be unique. The first matching
             ' branch wins, and an unmatched box still reaches the redraw check below.
             If sName = ComboBoxNCSlot02.Name Then
-                ContourPlot.Legend.TLab(0).TxT.Text = ComboBoxNCSlot02.Text
+                ContourPlot.Legend.TextLabels(0).TxT.Text = ComboBoxNCSlot02.Text
             ElseIf sName = ComboBox05.Name Then
                 ContourPlot.Axis(0).Label.Text = ComboBox05.Text
             ElseIf sName = ComboBoxTwo2.Name Then

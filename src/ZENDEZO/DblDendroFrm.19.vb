@@ -347,7 +347,7 @@ Partial Public NotInheritable Class DblDendroFrm
         ' order of groups can differ from their storage order in GLab.
         Dim groupIndex As Integer = _dendroStructure.Legend.GroupOrder(GetCheckedListBox21().SelectedIndex + 1)
         isChecked = GetCheckedListBox21().GetItemChecked(GetCheckedListBox21().SelectedIndex)
-        With _dendroStructure.Legend.GLab(groupIndex)
+        With _dendroStructure.Legend.GroupLabels(groupIndex)
             ' The item's check state is written back into the structure here, so selecting a group
             ' also saves whether it is shown.
             If Not isChecked Then
@@ -415,10 +415,10 @@ Partial Public NotInheritable Class DblDendroFrm
                 .Active = 1
                 LinePanel.Enabled = True
             End If
-            LineX1TextBox.Text = .X1
-            LineX2TextBox.Text = .X2
-            LineY1TextBox.Text = .Y1
-            LineY2TextBox.Text = .Y2
+            LineX1TextBox.Text = .X12
+            LineX2TextBox.Text = .X22
+            LineY1TextBox.Text = .Y12
+            LineY2TextBox.Text = .Y22
             ' The preview is drawn on a local reference and then handed back through
             ' SetLineSplitButton.
             Dim lineButton As SplitButton = LineSplitButton

@@ -13,7 +13,7 @@ Partial Public NotInheritable Class DblDendroFrm
   Private Sub LoadControlStates()
     ' Every load forces these two values to 0, whatever was saved. This happens before
     ' ResetAxisLabelLayouts receives the structure, so that call sees the zeroed values.
-    _dendroStructure.PD.Orientation = 0
+    _dendroStructure.PlotData.Orientation = 0
     _dendroStructure.Parms.DistanceDirection = 0
 
     ' Runs before any control is filled. The axis label layout is applied again by
@@ -505,36 +505,36 @@ Partial Public NotInheritable Class DblDendroFrm
 
     FillOrderList(0)
 
-    SetCheckAndPanelEnabled(EnableCheck, ContentPanel, _dendroStructure.PD.ShowBackgroundFrame)
+    SetCheckAndPanelEnabled(EnableCheck, ContentPanel, _dendroStructure.PlotData.ShowBackgroundFrame)
 
-    SetCheckAndPanelEnabled(ShowCheck, MainPanel, _dendroStructure.PD.ShowBackgroundFill)
+    SetCheckAndPanelEnabled(ShowCheck, MainPanel, _dendroStructure.PlotData.ShowBackgroundFill)
 
-    SetCheckAndPanelEnabled(FirstCheckBox, SidePanel2, _dendroStructure.PD.ShowInteriorFill)
+    SetCheckAndPanelEnabled(FirstCheckBox, SidePanel2, _dendroStructure.PlotData.ShowInteriorFill)
 
-    ApplyLineGroups(SplitAction, _dendroStructure.PD.BackgroundFrame)
+    ApplyLineGroups(SplitAction, _dendroStructure.PlotData.BackgroundFrame)
 
-    ApplyFillStyle(SplitButton28, _dendroStructure.PD.BackgroundFill)
+    ApplyFillStyle(SplitButton28, _dendroStructure.PlotData.BackgroundFill)
 
     ApplyFillStyle(SplitButton12, _dendroStructure.Parms.NonClusterFillRows)
 
     ApplyFillStyle(SplitButton012, _dendroStructure.Parms.NonClusterFillVars)
 
-    ApplyFillStyle(SplitButton27, _dendroStructure.PD.InteriorFill)
+    ApplyFillStyle(SplitButton27, _dendroStructure.PlotData.InteriorFill)
 
-    SetSpinValue(SpinBox3, _dendroStructure.PD.BackgroundTransparency)
+    SetSpinValue(SpinBox3, _dendroStructure.PlotData.BackgroundTransparency)
 
-    SetSpinValue(SpinBox22, _dendroStructure.PD.InteriorTransparency)
+    SetSpinValue(SpinBox22, _dendroStructure.PlotData.InteriorTransparency)
 
     SetSpinValue(SpinBoxNc1, _dendroStructure.Parms.NonClusterTransparencyRows)
 
     SetSpinValue(SpinBox022, _dendroStructure.Parms.NonClusterTransparencyVars)
 
-    SetSpinValue(SpinBoxNc1, _dendroStructure.PD.Margin(2))
-    SetSpinValue(SpinBoxNc2, _dendroStructure.PD.Margin(3))
+    SetSpinValue(SpinBoxNc1, _dendroStructure.PlotData.Margin(2))
+    SetSpinValue(SpinBoxNc2, _dendroStructure.PlotData.Margin(3))
 
-    SetSpinValue(SpinBox12, _dendroStructure.PD.Margin(0))
+    SetSpinValue(SpinBox12, _dendroStructure.PlotData.Margin(0))
 
-    SetSpinValue(SpinBoxNc3, _dendroStructure.PD.Margin(1))
+    SetSpinValue(SpinBoxNc3, _dendroStructure.PlotData.Margin(1))
 
     SetSpinValue(SpinBoxNC4, _dendroStructure.Parms.SpaceRows)
 
@@ -568,9 +568,9 @@ Partial Public NotInheritable Class DblDendroFrm
 
     SetCheckOnly(CheckBox012, _dendroStructure.Parms.TrunkRows)
 
-    SetSpinValue(SpinBoxNcFifth, _dendroStructure.PD.DataHeight)
+    SetSpinValue(SpinBoxNcFifth, _dendroStructure.PlotData.DataHeight)
 
-    SetSpinValue(SpinBoxNcFourth, _dendroStructure.PD.DataWidth)
+    SetSpinValue(SpinBoxNcFourth, _dendroStructure.PlotData.DataWidth)
 
     ' These three panels are disabled on every load, whatever the saved settings hold.
     GetPanel3.Enabled = False
@@ -605,23 +605,23 @@ Partial Public NotInheritable Class DblDendroFrm
 
     ' The legend controls show entry 1 of GLab, VLab and SLab. Entry 0 is read only for symbol
     ' size, width and length further down.
-    SetCheckOnly(CheckBoxSlot52, _dendroStructure.Legend.GLab(1).NewColumn)
+    SetCheckOnly(CheckBoxSlot52, _dendroStructure.Legend.GroupLabels(1).NewColumn)
 
-    SetCheckOnly(CheckBoxSlot31, _dendroStructure.Legend.VLab(1).NewColumn)
+    SetCheckOnly(CheckBoxSlot31, _dendroStructure.Legend.ValueLabels2(1).NewColumn)
 
-    SetCheckOnly(CheckBoxSlot32, _dendroStructure.Legend.SLab(1).NewColumn)
+    SetCheckOnly(CheckBoxSlot32, _dendroStructure.Legend.SymbolLabels(1).NewColumn)
 
-    SetCheckAndPanelEnabled(CheckBox10, Panel08, _dendroStructure.Legend.GLab(1).ShowVertSpace)
+    SetCheckAndPanelEnabled(CheckBox10, Panel08, _dendroStructure.Legend.GroupLabels(1).ShowVertSpace)
 
-    SetCheckAndPanelEnabled(CheckBox13, Panel11, _dendroStructure.Legend.VLab(1).ShowVertSpace)
+    SetCheckAndPanelEnabled(CheckBox13, Panel11, _dendroStructure.Legend.ValueLabels2(1).ShowVertSpace)
 
-    SetCheckAndPanelEnabled(CheckBox16, Panel14, _dendroStructure.Legend.SLab(1).ShowVertSpace)
+    SetCheckAndPanelEnabled(CheckBox16, Panel14, _dendroStructure.Legend.SymbolLabels(1).ShowVertSpace)
 
-    SetCheckAndPanelEnabled(CheckBox29, Panel27, _dendroStructure.Legend.GLab(1).CustomTitle)
+    SetCheckAndPanelEnabled(CheckBox29, Panel27, _dendroStructure.Legend.GroupLabels(1).CustomTitle)
 
-    SetCheckAndPanelEnabled(CheckBox362, Panel32, _dendroStructure.Legend.VLab(1).CustomTitle)
+    SetCheckAndPanelEnabled(CheckBox362, Panel32, _dendroStructure.Legend.ValueLabels2(1).CustomTitle)
 
-    SetCheckAndPanelEnabled(CheckBox41, Panel37, _dendroStructure.Legend.SLab(1).CustomTitle)
+    SetCheckAndPanelEnabled(CheckBox41, Panel37, _dendroStructure.Legend.SymbolLabels(1).CustomTitle)
 
     Dim Lab12 As String = StringTable.ReadString(60160)
 
@@ -663,13 +663,13 @@ Partial Public NotInheritable Class DblDendroFrm
 
     OnCleanupEmpty()
 
-    SetSpinValue(Spin_NumVars, _dendroStructure.Ex.NumVars)
+    SetSpinValue(Spin_NumVars, _dendroStructure.Extents.NumVars)
 
-    SetSpinValue(SpinBox03, _dendroStructure.Ex.MaxVariableClusters)
+    SetSpinValue(SpinBox03, _dendroStructure.Extents.MaxVariableClusters)
 
-    SetSpinValue(Spin_NumRows, _dendroStructure.Ex.NumRows)
+    SetSpinValue(Spin_NumRows, _dendroStructure.Extents.NumRows)
 
-    SetSpinValue(SpinBoxNc05, _dendroStructure.Ex.MaxRowClusters)
+    SetSpinValue(SpinBoxNc05, _dendroStructure.Extents.MaxRowClusters)
 
     WireButtonClick(CopyButton)
 
@@ -730,65 +730,65 @@ Partial Public NotInheritable Class DblDendroFrm
       GetPanel9.Enabled = True
     End If
 
-    SetSpinValue(GetSpinBox09, _dendroStructure.Legend.GLab(1).VerticalSpace)
+    SetSpinValue(GetSpinBox09, _dendroStructure.Legend.GroupLabels(1).VerticalSpace)
 
-    SetSpinValue(GetSpinBox12, _dendroStructure.Legend.VLab(1).VerticalSpace)
+    SetSpinValue(GetSpinBox12, _dendroStructure.Legend.ValueLabels2(1).VerticalSpace)
 
-    SetSpinValue(GetSpinBox15, _dendroStructure.Legend.SLab(1).VerticalSpace)
+    SetSpinValue(GetSpinBox15, _dendroStructure.Legend.SymbolLabels(1).VerticalSpace)
 
     ' Symbol sizes, widths and lengths are loaded for both entry 0 and entry 1 of the legend label
     ' arrays.
-    SetSpinValue(SpinBox86, _dendroStructure.Legend.GLab(0).SymbolSize)
+    SetSpinValue(SpinBox86, _dendroStructure.Legend.GroupLabels(0).SymbolSize)
 
-    SetSpinValue(SpinGroupSymbolSize, _dendroStructure.Legend.GLab(1).SymbolSize)
+    SetSpinValue(SpinGroupSymbolSize, _dendroStructure.Legend.GroupLabels(1).SymbolSize)
 
-    SetSpinValue(SpinBoxSlot45, _dendroStructure.Legend.SLab(0).SymbolSize)
+    SetSpinValue(SpinBoxSlot45, _dendroStructure.Legend.SymbolLabels(0).SymbolSize)
 
-    SetSpinValue(GetSpinBoxSlot36, _dendroStructure.Legend.SLab(1).SymbolSize)
+    SetSpinValue(GetSpinBoxSlot36, _dendroStructure.Legend.SymbolLabels(1).SymbolSize)
 
-    SetSpinValue(SpinBox3, _dendroStructure.Legend.VLab(0).Width)
+    SetSpinValue(SpinBox3, _dendroStructure.Legend.ValueLabels2(0).Width)
 
-    SetSpinValue(SpinBox4, _dendroStructure.Legend.VLab(0).Length)
+    SetSpinValue(SpinBox4, _dendroStructure.Legend.ValueLabels2(0).Length)
 
-    SetSpinValue(GetSpinBox2, _dendroStructure.Legend.VLab(1).Width)
+    SetSpinValue(GetSpinBox2, _dendroStructure.Legend.ValueLabels2(1).Width)
 
-    SetSpinValue(GetSpinBox1, _dendroStructure.Legend.VLab(1).Length)
+    SetSpinValue(GetSpinBox1, _dendroStructure.Legend.ValueLabels2(1).Length)
 
     ' These six legend text boxes pass 1 as the first argument of SetTextBoxText, where every
     ' other call in this method passes 0.
-    SetTextBoxText(1, GetTextBox28, _dendroStructure.Legend.GLab(1).Title.Text)
+    SetTextBoxText(1, GetTextBox28, _dendroStructure.Legend.GroupLabels(1).Title.Text)
 
-    SetTextBoxText(1, GetTextBox35, _dendroStructure.Legend.VLab(1).Title.Text)
+    SetTextBoxText(1, GetTextBox35, _dendroStructure.Legend.ValueLabels2(1).Title.Text)
 
-    SetTextBoxText(1, GetTextBox40, _dendroStructure.Legend.SLab(1).Title.Text)
+    SetTextBoxText(1, GetTextBox40, _dendroStructure.Legend.SymbolLabels(1).Title.Text)
 
-    SetTextBoxText(1, GetTextBox60, _dendroStructure.Legend.GLab(1).TxT.Text)
+    SetTextBoxText(1, GetTextBox60, _dendroStructure.Legend.GroupLabels(1).TxT.Text)
 
-    SetTextBoxText(1, GetTextBox1, _dendroStructure.Legend.VLab(1).TxT.Text)
+    SetTextBoxText(1, GetTextBox1, _dendroStructure.Legend.ValueLabels2(1).TxT.Text)
 
-    SetTextBoxText(1, GetTextBox2, _dendroStructure.Legend.SLab(1).TxT.Text)
+    SetTextBoxText(1, GetTextBox2, _dendroStructure.Legend.SymbolLabels(1).TxT.Text)
 
-    SetCheckAndPanelEnabled(CheckBox76, Panel100, _dendroStructure.Legend.GLab(1).CustomFont)
+    SetCheckAndPanelEnabled(CheckBox76, Panel100, _dendroStructure.Legend.GroupLabels(1).CustomFont)
 
-    SetCheckAndPanelEnabled(CheckBox74, Panel1022, _dendroStructure.Legend.GLab(1).CustomLabel)
+    SetCheckAndPanelEnabled(CheckBox74, Panel1022, _dendroStructure.Legend.GroupLabels(1).CustomLabel)
 
-    SetCheckAndPanelEnabled(CheckBox78, Panel98, _dendroStructure.Legend.GLab(1).CustomLayout)
+    SetCheckAndPanelEnabled(CheckBox78, Panel98, _dendroStructure.Legend.GroupLabels(1).CustomLayout)
 
-    SetCheckAndPanelEnabled(CheckBoxSlot29, PanelSlot30, _dendroStructure.Legend.GLab(1).CustomSize)
+    SetCheckAndPanelEnabled(CheckBoxSlot29, PanelSlot30, _dendroStructure.Legend.GroupLabels(1).CustomSize)
 
-    SetCheckAndPanelEnabled(CheckBox42, Panel7, _dendroStructure.Legend.VLab(1).CustomFont)
+    SetCheckAndPanelEnabled(CheckBox42, Panel7, _dendroStructure.Legend.ValueLabels2(1).CustomFont)
 
-    SetCheckAndPanelEnabled(CheckBox35, Panel6, _dendroStructure.Legend.VLab(1).CustomLayout)
+    SetCheckAndPanelEnabled(CheckBox35, Panel6, _dendroStructure.Legend.ValueLabels2(1).CustomLayout)
 
-    SetCheckAndPanelEnabled(CheckBox2, panel5, _dendroStructure.Legend.VLab(1).CustomWidth)
+    SetCheckAndPanelEnabled(CheckBox2, panel5, _dendroStructure.Legend.ValueLabels2(1).CustomWidth)
 
-    SetCheckAndPanelEnabled(CheckBox1, Panel4, _dendroStructure.Legend.VLab(1).CustomLength)
+    SetCheckAndPanelEnabled(CheckBox1, Panel4, _dendroStructure.Legend.ValueLabels2(1).CustomLength)
 
-    SetCheckAndPanelEnabled(CheckBox6, panel13, _dendroStructure.Legend.SLab(1).CustomFont)
+    SetCheckAndPanelEnabled(CheckBox6, panel13, _dendroStructure.Legend.SymbolLabels(1).CustomFont)
 
-    SetCheckAndPanelEnabled(CheckBox5, Panel122, _dendroStructure.Legend.SLab(1).CustomLayout)
+    SetCheckAndPanelEnabled(CheckBox5, Panel122, _dendroStructure.Legend.SymbolLabels(1).CustomLayout)
 
-    SetCheckAndPanelEnabled(CheckBoxSlot38, PanelSlot35, _dendroStructure.Legend.SLab(1).CustomSize)
+    SetCheckAndPanelEnabled(CheckBoxSlot38, PanelSlot35, _dendroStructure.Legend.SymbolLabels(1).CustomSize)
 
     SetSpinValue(SpinBoxSlot22, _dendroStructure.Legend.MarginInside(0))
 

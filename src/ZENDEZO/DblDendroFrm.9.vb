@@ -49,7 +49,7 @@ Partial Public NotInheritable Class DblDendroFrm
                     AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47752), _dendroStructure.Labs.Title2(1), _formType)
                 Case ButtonNC2.Name
                     _dataCount = 109
-                    If _dendroStructure.PD.Orientation = 0 Then
+                    If _dendroStructure.PlotData.Orientation = 0 Then
                         x = 18
                     Else
                         x = 10
@@ -89,7 +89,7 @@ Partial Public NotInheritable Class DblDendroFrm
                     End Select
                 Case ButtonNc11.Name
                     _dataCount = 110
-                    If _dendroStructure.PD.Orientation = 0 Then
+                    If _dendroStructure.PlotData.Orientation = 0 Then
                         y = 18
                     Else
                         y = 10
@@ -124,7 +124,7 @@ Partial Public NotInheritable Class DblDendroFrm
                     End Select
                 Case ButtonNC1.Name
                     _dataCount = 111
-                    If _dendroStructure.PD.Orientation = 0 Then
+                    If _dendroStructure.PlotData.Orientation = 0 Then
                         z = 10
                     Else
                         z = 12
@@ -160,7 +160,7 @@ Partial Public NotInheritable Class DblDendroFrm
                     End Select
                 Case ButtonNc9.Name
                     _dataCount = 112
-                    If _dendroStructure.PD.Orientation = 0 Then
+                    If _dendroStructure.PlotData.Orientation = 0 Then
                         aa = 10
                     Else
                         aa = 12
@@ -318,7 +318,7 @@ Partial Public NotInheritable Class DblDendroFrm
                 Case Button14.Name
                     _dataCount = 1
                     Btn = Button14
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Labs.Title1(2), StringTable.ReadString(48287), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Labs.Title1(2), StringTable.ReadString(48287), _formType)
                     ' This fetch, edit, store-back pattern writes Btn back through the setter. The
                     ' cast requires the control to be a ButtonNC, or InvalidCastException is
                     ' thrown.
@@ -326,112 +326,112 @@ Partial Public NotInheritable Class DblDendroFrm
                 Case Button18.Name
                     _dataCount = 2
                     Btn = Button18
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Labs.Title2(2), StringTable.ReadString(48354), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Labs.Title2(2), StringTable.ReadString(48354), _formType)
                     Button18 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button26.Name
                     _dataCount = 3
                     Btn = Button26
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Labs.Title1(3), StringTable.ReadString(48421), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Labs.Title1(3), StringTable.ReadString(48421), _formType)
                     Button26 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button17.Name
                     _dataCount = 4
                     Btn = Button17
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Labs.Title2(3), StringTable.ReadString(48494), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Labs.Title2(3), StringTable.ReadString(48494), _formType)
                     Button172 = CType(Btn, RenlevoControls.ButtonNC)
                 Case ButtonNc24.Name
                     _dataCount = 5
                     Btn = ButtonNc24
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Labs.Title1(0), StringTable.ReadString(48567), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Labs.Title1(0), StringTable.ReadString(48567), _formType)
                     ButtonNc24 = CType(Btn, RenlevoControls.ButtonNC)
                 Case ButtonNc22.Name
                     _dataCount = 6
                     Btn = ButtonNc22
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Labs.Title2(0), StringTable.ReadString(48636), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Labs.Title2(0), StringTable.ReadString(48636), _formType)
                     ButtonNc22 = CType(Btn, RenlevoControls.ButtonNC)
                 Case ButtonNc20.Name
                     _dataCount = 7
                     Btn = ButtonNc20
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Labs.Title1(1), StringTable.ReadString(48705), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Labs.Title1(1), StringTable.ReadString(48705), _formType)
                     ButtonNc20 = CType(Btn, RenlevoControls.ButtonNC)
                 Case ButtonNc18.Name
                     _dataCount = 8
                     Btn = ButtonNc18
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Labs.Title2(1), StringTable.ReadString(48776), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Labs.Title2(1), StringTable.ReadString(48776), _formType)
                     ButtonNc18 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button13.Name
                     _dataCount = 9
                     Btn = Button13
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.Label, StringTable.ReadString(48847), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.Label, StringTable.ReadString(48847), _formType)
                     Button13 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button06.Name
                     _dataCount = 34
                     Btn = Button06
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.Label2, StringTable.ReadString(48910), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.Label2, StringTable.ReadString(48910), _formType)
                     Button06 = CType(Btn, RenlevoControls.ButtonNC)
                 Case ButtonNc13.Name
                     _dataCount = 10
                     Btn = ButtonNc13
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Axis(0).Ref.Label, StringTable.ReadString(150559), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Axis(0).Ref.Label, StringTable.ReadString(150559), _formType)
                     ButtonNc13 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button39.Name
                     _dataCount = 11
                     Btn = Button39
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Axis(1).Ref.Label, StringTable.ReadString(150676), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Axis(1).Ref.Label, StringTable.ReadString(150676), _formType)
                     Button392 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button40.Name
                     _dataCount = 12
                     Btn = Button40
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Axis(2).Ref.Label, StringTable.ReadString(150789), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Axis(2).Ref.Label, StringTable.ReadString(150789), _formType)
                     Button40 = CType(Btn, RenlevoControls.ButtonNC)
                 Case ButtonNc15.Name
                     _dataCount = 13
                     Btn = ButtonNc15
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Axis(3).Ref.Label, StringTable.ReadString(150892), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Axis(3).Ref.Label, StringTable.ReadString(150892), _formType)
                     ButtonNc15 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button302.Name
                     _dataCount = 14
                     Btn = Button302
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Axis(1).Label, StringTable.ReadString(150999), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Axis(1).Label, StringTable.ReadString(150999), _formType)
                     Button30 = CType(Btn, RenlevoControls.ButtonNC)
                 Case ButtonNc12.Name
                     _dataCount = 15
                     Btn = ButtonNc12
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Axis(0).Label, StringTable.ReadString(151092), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Axis(0).Label, StringTable.ReadString(151092), _formType)
                     ButtonNc12 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button31.Name
                     _dataCount = 16
                     Btn = Button31
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Axis(3).Label, StringTable.ReadString(151189), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Axis(3).Label, StringTable.ReadString(151189), _formType)
                     Button312 = CType(Btn, RenlevoControls.ButtonNC)
                 Case ButtonNc10.Name
                     _dataCount = 17
                     Btn = ButtonNc10
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Axis(2).Label, StringTable.ReadString(151276), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Axis(2).Label, StringTable.ReadString(151276), _formType)
                     ButtonNc10 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button622.Name
                     _dataCount = 18
                     Btn = Button622
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.GLab(0).TxT, StringTable.ReadString(49581), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), _formType)
                     Button63 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button72.Name
                     _dataCount = 19
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), _dendroStructure.Legend.GLab(0).TxT, _formType)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), _dendroStructure.Legend.GroupLabels(0).TxT, _formType)
                 Case Button64.Name
                     _dataCount = 20
                     ' List row r maps to GroupOrder(r + 1). Entry 0 (GLab(0)) is edited only by
                     ' its own two buttons. If SelectedIndex is -1, the lookup uses entry 0.
                     Dim GroupNum As Integer = _dendroStructure.Legend.GroupOrder(GetCheckedListBox21().SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & GroupNum.ToString() & StringTable.ReadString(49740), _dendroStructure.Legend.GLab(GroupNum).TxT, _formType)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & GroupNum.ToString() & StringTable.ReadString(49740), _dendroStructure.Legend.GroupLabels(GroupNum).TxT, _formType)
                 Case GroupLabelButton.Name
                     _dataCount = 21
                     Dim GroupNum As Integer = _dendroStructure.Legend.GroupOrder(GetCheckedListBox21().SelectedIndex + 1)
                     Btn = GroupLabelButton
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.GLab(GroupNum).TxT, StringTable.ReadString(49713) & GroupNum.ToString() & StringTable.ReadString(49767), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.GroupLabels(GroupNum).TxT, StringTable.ReadString(49713) & GroupNum.ToString() & StringTable.ReadString(49767), _formType)
                     GroupLabelButton = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button2.Name
                     _dataCount = 26
                     Btn = Button2
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.VLab(0).TxT, StringTable.ReadString(49932), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), _formType)
                     Button2 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button6.Name
                     _dataCount = 27
@@ -439,19 +439,19 @@ Partial Public NotInheritable Class DblDendroFrm
                     ' + 1. VLab(0) has its own buttons.
                     Dim LabNum As Integer = _vLabIndexMap(GetCheckedListBox20().SelectedIndex + 1)
                     Btn = Button6
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.VLab(LabNum).TxT, StringTable.ReadString(50023) & LabNum.ToString() & StringTable.ReadString(49767), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.ValueLabels2(LabNum).TxT, StringTable.ReadString(50023) & LabNum.ToString() & StringTable.ReadString(49767), _formType)
                     Button62 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button1.Name
                     _dataCount = 28
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), _dendroStructure.Legend.VLab(0).TxT, _formType)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), _dendroStructure.Legend.ValueLabels2(0).TxT, _formType)
                 Case Button5.Name
                     _dataCount = 29
                     Dim LabNum As Integer = _vLabIndexMap(GetCheckedListBox20().SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & LabNum.ToString() & StringTable.ReadString(49740), _dendroStructure.Legend.VLab(LabNum).TxT, _formType)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & LabNum.ToString() & StringTable.ReadString(49740), _dendroStructure.Legend.ValueLabels2(LabNum).TxT, _formType)
                 Case Button4.Name
                     _dataCount = 30
                     Btn = Button4
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.SLab(0).TxT, StringTable.ReadString(50121), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), _formType)
                     Button4 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button8.Name
                     _dataCount = 31
@@ -459,45 +459,45 @@ Partial Public NotInheritable Class DblDendroFrm
                     ' r + 1. SLab(0) has its own buttons.
                     Dim SymNum As Integer = _rowClusterIds(GetCheckedListBox19().SelectedIndex + 1)
                     Btn = Button8
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.SLab(SymNum).TxT, StringTable.ReadString(50216) & SymNum.ToString() & StringTable.ReadString(49767), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.SymbolLabels(SymNum).TxT, StringTable.ReadString(50216) & SymNum.ToString() & StringTable.ReadString(49767), _formType)
                     Button8 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button3.Name
                     _dataCount = 32
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), _dendroStructure.Legend.SLab(0).TxT, _formType)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), _dendroStructure.Legend.SymbolLabels(0).TxT, _formType)
                 Case Button7.Name
                     _dataCount = 33
                     Dim SymNum As Integer = _rowClusterIds(GetCheckedListBox19().SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & SymNum.ToString() & StringTable.ReadString(49740), _dendroStructure.Legend.SLab(SymNum).TxT, _formType)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & SymNum.ToString() & StringTable.ReadString(49740), _dendroStructure.Legend.SymbolLabels(SymNum).TxT, _formType)
                 Case Button312.Name
                     _dataCount = 35
                     Dim GroupNum As Integer = _dendroStructure.Legend.GroupOrder(GetCheckedListBox21().SelectedIndex + 1)
                     Btn = Button312
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.GLab(GroupNum).Title, StringTable.ReadString(50322), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.GroupLabels(GroupNum).Title, StringTable.ReadString(50322), _formType)
                     Button31 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button30.Name
                     _dataCount = 36
                     Dim GroupNum As Integer = _dendroStructure.Legend.GroupOrder(GetCheckedListBox21().SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & GroupNum.ToString() & StringTable.ReadString(50403), _dendroStructure.Legend.GLab(GroupNum).Title, _formType)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & GroupNum.ToString() & StringTable.ReadString(50403), _dendroStructure.Legend.GroupLabels(GroupNum).Title, _formType)
                 Case GetButton34().Name
                     _dataCount = 39
                     Dim LabNum As Integer = _vLabIndexMap(GetCheckedListBox20().SelectedIndex + 1)
                     Btn = GetButton34()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.VLab(LabNum).Title, StringTable.ReadString(50526), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.ValueLabels2(LabNum).Title, StringTable.ReadString(50526), _formType)
                     Button34 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button33.Name
                     _dataCount = 40
                     Dim LabNum As Integer = _vLabIndexMap(GetCheckedListBox20().SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) & LabNum.ToString() & StringTable.ReadString(50403), _dendroStructure.Legend.VLab(LabNum).Title, _formType)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) & LabNum.ToString() & StringTable.ReadString(50403), _dendroStructure.Legend.ValueLabels2(LabNum).Title, _formType)
                 Case Button392.Name
                     _dataCount = 41
                     Dim SymNum As Integer = _rowClusterIds(GetCheckedListBox19().SelectedIndex + 1)
                     Btn = GetButton34()
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Legend.SLab(SymNum).Title, StringTable.ReadString(50526), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.SymbolLabels(SymNum).Title, StringTable.ReadString(50526), _formType)
                     Button34 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button38.Name
                     _dataCount = 42
                     Dim SymNum As Integer = _rowClusterIds(GetCheckedListBox19().SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & SymNum.ToString() & StringTable.ReadString(50403), _dendroStructure.Legend.SLab(SymNum).Title, _formType)
+                    AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & SymNum.ToString() & StringTable.ReadString(50403), _dendroStructure.Legend.SymbolLabels(SymNum).Title, _formType)
                 Case Button382.Name
                     _dataCount = 201
                     Btn = Button382
@@ -558,17 +558,17 @@ Partial Public NotInheritable Class DblDendroFrm
                     _dataCount = 321
                     Btn = Button16
                     ' Comments are addressed as list row + 1.
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.Labs.Comments(GetCheckedListBox25().SelectedIndex + 1), StringTable.ReadString(51897), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.Labs.Comments(GetCheckedListBox25().SelectedIndex + 1), StringTable.ReadString(51897), _formType)
                     Button17 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button01.Name
                     _dataCount = 330
                     Btn = Button01
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.GL.Title, StringTable.ReadString(151759), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.GL.Title, StringTable.ReadString(151759), _formType)
                     Button01 = CType(Btn, RenlevoControls.ButtonNC)
                 Case ButtonNc36.Name
                     _dataCount = 331
                     Btn = ButtonNc36
-                    AxisHelper.EditTextButton(Btn, _dendroStructure.GL.Label, StringTable.ReadString(151846), _formType)
+                    AxisHelper.EditTextFormat(Btn, _dendroStructure.GL.Label, StringTable.ReadString(151846), _formType)
                     ButtonNc36 = CType(Btn, RenlevoControls.ButtonNC)
                 Case ButtonNc31.Name
                     _dataCount = 332
@@ -601,10 +601,10 @@ Partial Public NotInheritable Class DblDendroFrm
                         ' The new line spans the full axis 2 reference range in X and the axis 0
                         ' reference range in Y. The bounds are stored as text, and CStr formats
                         ' numbers with the current culture.
-                        .X1 = CStr(_dendroStructure.Axis(2).Ref.Minimum)
-                        .X2 = CStr(_dendroStructure.Axis(2).Ref.Maximum)
-                        .Y1 = CStr(_dendroStructure.Axis(0).Ref.Minimum)
-                        .Y2 = CStr(_dendroStructure.Axis(0).Ref.Maximum)
+                        .X12 = CStr(_dendroStructure.Axis(2).Ref.Minimum)
+                        .X22 = CStr(_dendroStructure.Axis(2).Ref.Maximum)
+                        .Y12 = CStr(_dendroStructure.Axis(0).Ref.Minimum)
+                        .Y22 = CStr(_dendroStructure.Axis(0).Ref.Maximum)
                         .Line = CType(_dendroStructure.Line(_dendroStructure.NumLines - 1).Line.Clone, LegendStructures.LineGroupsStructure)
                     End With
                     ' On entry Legend.NumVLab must equal the old NumLines plus NumExtraLines. VLab
@@ -615,20 +615,20 @@ Partial Public NotInheritable Class DblDendroFrm
                     Dim Temp1(NumOld) As LegendStructures.LegendGroupType
                     Dim i, k As Integer
                     For i = 0 To _dendroStructure.Legend.NumVLab
-                        Temp1(i) = CType(_dendroStructure.Legend.VLab(i).Clone, LegendStructures.LegendGroupType)
+                        Temp1(i) = CType(_dendroStructure.Legend.ValueLabels2(i).Clone, LegendStructures.LegendGroupType)
                     Next i
                     _dendroStructure.Legend.NumVLab = _dendroStructure.NumLines + _dendroStructure.NumExtraLines
                     ' ReDim without Preserve throws away every VLab entry, so all of them are
                     ' cloned into Temp1 first and written back by the two loops below.
-                    ReDim _dendroStructure.Legend.VLab(_dendroStructure.Legend.NumVLab)
+                    ReDim _dendroStructure.Legend.ValueLabels2(_dendroStructure.Legend.NumVLab)
                     i = 0
                     ' Entries below the new NumLines keep their index. The slot at NumLines is the
                     ' new line's entry and is built fresh by ConfigureLegendGroup with kind 3.
                     For k = 0 To _dendroStructure.NumLines
                         If k < _dendroStructure.NumLines Then
-                            _dendroStructure.Legend.VLab(k) = CType(Temp1(k).Clone, LegendStructures.LegendGroupType)
+                            _dendroStructure.Legend.ValueLabels2(k) = CType(Temp1(k).Clone, LegendStructures.LegendGroupType)
                         Else
-                            PlotRenderer3.ConfigureLegendGroup(3, _dendroStructure.NumLines, _dendroStructure.Legend.VLab(k))
+                            PlotRenderer3.ConfigureLegendGroup(3, _dendroStructure.NumLines, _dendroStructure.Legend.ValueLabels2(k))
                         End If
                         i += 1
                     Next
@@ -636,7 +636,7 @@ Partial Public NotInheritable Class DblDendroFrm
                     ' going from 2 to 3 with 2 extra lines gives NumVLab 5: indices 0 to 2 are
                     ' copied as they are, 3 is new, and 4 and 5 come from old 3 and 4.
                     For k = 1 To _dendroStructure.NumExtraLines
-                        _dendroStructure.Legend.VLab(k + _dendroStructure.NumLines) = CType(Temp1(k + _dendroStructure.NumLines - 1).Clone, LegendStructures.LegendGroupType)
+                        _dendroStructure.Legend.ValueLabels2(k + _dendroStructure.NumLines) = CType(Temp1(k + _dendroStructure.NumLines - 1).Clone, LegendStructures.LegendGroupType)
                     Next
                     ' List row r shows entry r + 1, so NumLines - 1 is the row of the line just
                     ' added.
@@ -649,7 +649,7 @@ Partial Public NotInheritable Class DblDendroFrm
                     ' so each legend entry stays paired with its line.
                     If _dendroStructure.NumLines > 1 And DelG >= 0 Then
                         PlotFormFactory.RemoveArrayItem(_dendroStructure.NumLines, DelG, _dendroStructure.Line)
-                        PlotFormFactory.RemoveArrayItem(_dendroStructure.Legend.NumVLab, DelG, _dendroStructure.Legend.VLab)
+                        PlotFormFactory.RemoveArrayItem(_dendroStructure.Legend.NumVLab, DelG, _dendroStructure.Legend.ValueLabels2)
                         FillLineList(_dendroStructure.NumLines - 1)
                         FillLegendLabels(_dendroStructure.NumLines - 1)
                     End If
@@ -700,8 +700,8 @@ Partial Public NotInheritable Class DblDendroFrm
                     ' NumSLab is kept equal to NumRefs. The new label is built by
                     ' ConfigureLegendGroup with kind 4, while line entries use kind 3.
                     _dendroStructure.Legend.NumSLab = _dendroStructure.ExtraSymbols.NumRefs
-                    ReDim Preserve _dendroStructure.Legend.SLab(_dendroStructure.ExtraSymbols.NumRefs)
-                    PlotRenderer3.ConfigureLegendGroup(4, _dendroStructure.ExtraSymbols.NumRefs, _dendroStructure.Legend.SLab(_dendroStructure.ExtraSymbols.NumRefs))
+                    ReDim Preserve _dendroStructure.Legend.SymbolLabels(_dendroStructure.ExtraSymbols.NumRefs)
+                    PlotRenderer3.ConfigureLegendGroup(4, _dendroStructure.ExtraSymbols.NumRefs, _dendroStructure.Legend.SymbolLabels(_dendroStructure.ExtraSymbols.NumRefs))
                     FillSymbolGroupList(G1)
                     FillSymbolRefList(_dendroStructure.ExtraSymbols.NumRefs)
                 ' G counts the groups before removal, so G2 clamps the reselected row to the last
@@ -722,7 +722,7 @@ Partial Public NotInheritable Class DblDendroFrm
                         PlotFormFactory.RemoveArrayItem(_dendroStructure.ExtraSymbols.NumGroups, G1, _dendroStructure.ExtraSymbols.Group)
                         PlotFormFactory.RemoveArrayItem(_dendroStructure.ExtraSymbols.NumRefs, G1, _dendroStructure.ExtraSymbols.Ref)
                         PlotFormFactory.RemoveArrayItem(G, G1, _dendroStructure.ExtraSymbols.Value)
-                        PlotFormFactory.RemoveArrayItem(_dendroStructure.Legend.NumSLab, G1, _dendroStructure.Legend.SLab)
+                        PlotFormFactory.RemoveArrayItem(_dendroStructure.Legend.NumSLab, G1, _dendroStructure.Legend.SymbolLabels)
                         FillSymbolGroupList(G2)
                         FillSymbolRefList(G2)
                     End If

@@ -33,22 +33,22 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                 ' List SelectedIndex is zero-based and the plot collections are read one-based, so
                 ' 0 in the list is Line(1).
                 With Plot.Line(GetCheckedListBox05().SelectedIndex + 1)
-                    .X1 = CType(TextBox4, TextBox).Text
+                    .X12 = CType(TextBox4, TextBox).Text
                 End With
 
             Case CType(TextBox2, Control).Name
                 With Plot.Line(GetCheckedListBox05().SelectedIndex + 1)
-                    .X2 = CType(TextBox2, TextBox).Text
+                    .X22 = CType(TextBox2, TextBox).Text
                 End With
 
             Case CType(TextBox3, Control).Name
                 With Plot.Line(GetCheckedListBox05().SelectedIndex + 1)
-                    .Y1 = CType(TextBox3, TextBox).Text
+                    .Y12 = CType(TextBox3, TextBox).Text
                 End With
 
             Case CType(TextBox1, Control).Name
                 With Plot.Line(GetCheckedListBox05().SelectedIndex + 1)
-                    .Y2 = CType(TextBox1, TextBox).Text
+                    .Y22 = CType(TextBox1, TextBox).Text
                 End With
 
             Case CType(GetTextBox5(), Control).Name  '''''text
@@ -86,33 +86,33 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                 ' The list shows groups in display order, and GroupOrder turns the list position
                 ' into the GLab index.
                 Dim g As Integer = Plot.Legend.GroupOrder(GetCheckedListBox04().SelectedIndex + 1)
-                Plot.Legend.GLab(g).TxT.Text = CType(TextBox10, TextBox).Text
+                Plot.Legend.GroupLabels(g).TxT.Text = CType(TextBox10, TextBox).Text
 
             Case CType(TextBoxNc1, Control).Name
                 ' GroupIndexes maps the list position to the TLab entry, the same way _indexArrayC
                 ' and _indexArrayB do for VLab and SLab.
-                With Plot.Legend.TLab(GroupIndexes(GetCheckedListBox01().SelectedIndex + 1))
+                With Plot.Legend.TextLabels(GroupIndexes(GetCheckedListBox01().SelectedIndex + 1))
                     .CombiningText = CType(TextBoxNc1, TextBox).Text
                 End With
 
             Case CType(TextBox41, Control).Name
-                Plot.Legend.VLab(_indexArrayC(GetCheckedListBox03().SelectedIndex + 1)).TxT.Text = CType(TextBox41, TextBox).Text
+                Plot.Legend.ValueLabels2(_indexArrayC(GetCheckedListBox03().SelectedIndex + 1)).TxT.Text = CType(TextBox41, TextBox).Text
 
             Case CType(TextBox42, Control).Name
-                Plot.Legend.SLab(_indexArrayB(GetCheckedListBox02().SelectedIndex + 1)).TxT.Text = CType(TextBox42, TextBox).Text
+                Plot.Legend.SymbolLabels(_indexArrayB(GetCheckedListBox02().SelectedIndex + 1)).TxT.Text = CType(TextBox42, TextBox).Text
 
             Case CType(TextBox01, Control).Name  ''''group legend title 
                 Dim g As Integer = Plot.Legend.GroupOrder(GetCheckedListBox04().SelectedIndex + 1)
-                Plot.Legend.GLab(g).Title.Text = CType(TextBox01, TextBox).Text
+                Plot.Legend.GroupLabels(g).Title.Text = CType(TextBox01, TextBox).Text
 
             Case CType(TextBox02, Control).Name
-                Plot.Legend.TLab(GroupIndexes(GetCheckedListBox01().SelectedIndex + 1)).Title.Text = CType(TextBox02, TextBox).Text
+                Plot.Legend.TextLabels(GroupIndexes(GetCheckedListBox01().SelectedIndex + 1)).Title.Text = CType(TextBox02, TextBox).Text
 
             Case CType(TextBox03, Control).Name
-                Plot.Legend.VLab(_indexArrayC(GetCheckedListBox03().SelectedIndex + 1)).Title.Text = CType(TextBox03, TextBox).Text
+                Plot.Legend.ValueLabels2(_indexArrayC(GetCheckedListBox03().SelectedIndex + 1)).Title.Text = CType(TextBox03, TextBox).Text
 
             Case CType(TextBox04, Control).Name
-                Plot.Legend.SLab(_indexArrayB(GetCheckedListBox02().SelectedIndex + 1)).Title.Text = CType(TextBox04, TextBox).Text
+                Plot.Legend.SymbolLabels(_indexArrayB(GetCheckedListBox02().SelectedIndex + 1)).Title.Text = CType(TextBox04, TextBox).Text
 
             ' Any other box rebuilds the label list for the selected group instead of storing its
             ' text.

@@ -68,9 +68,9 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 			ElseIf item = SpinBox3.Name Then
 				Plot.Labs.Comments(GetCheckedListBox07().SelectedIndex + 1).ShiftH(Plot.Labs.Comments(GetCheckedListBox07().SelectedIndex + 1).LayType) = SpinBox3.Value
 			ElseIf item = SpinBox72.Name Then
-				Plot.PD.DataWidth = SpinBox72.Value
+				Plot.PlotData.DataWidth = SpinBox72.Value
 			ElseIf item = SpinBox74.Name Then
-				Plot.PD.DataHeight = SpinBox74.Value
+				Plot.PlotData.DataHeight = SpinBox74.Value
 			ElseIf item = SpinBoxNc8.Name Then
 				Plot.Legend.MarginInside(0) = SpinBoxNc8.Value
 			ElseIf item = SpinBoxNC7.Name Then
@@ -102,74 +102,74 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 			ElseIf item = SpinBox68.Name Then
 				Plot.Legend.ShiftH = SpinBox68.Value
 			ElseIf item = SpinBoxNc10.Name Then
-				Plot.Legend.SLab(0).SymbolSize = SpinBoxNc10.Value
+				Plot.Legend.SymbolLabels(0).SymbolSize = SpinBoxNc10.Value
 			ElseIf item = GetSpinBoxNc9().Name Then
 				' Legend label index 0 is set by its own spinners. A list selection reaches its
 				' entry through _indexArrayB at SelectedIndex + 1, so the array's first used slot
 				' is 1.
-				Plot.Legend.SLab(_indexArrayB(GetCheckedListBox02().SelectedIndex + 1)).SymbolSize = GetSpinBoxNc9().Value
+				Plot.Legend.SymbolLabels(_indexArrayB(GetCheckedListBox02().SelectedIndex + 1)).SymbolSize = GetSpinBoxNc9().Value
 			ElseIf item = SpinBox15.Name Then
-				Plot.Legend.GLab(0).SymbolSize = SpinBox15.Value
+				Plot.Legend.GroupLabels(0).SymbolSize = SpinBox15.Value
 			ElseIf item = SpinBox35.Name Then
 				' GroupOrder turns the selected list position into a group number before GLab is
 				' indexed.
 				gn = Plot.Legend.GroupOrder(GetCheckedListBox04().SelectedIndex + 1)
-				Plot.Legend.GLab(gn).SymbolSize = SpinBox35.Value
+				Plot.Legend.GroupLabels(gn).SymbolSize = SpinBox35.Value
 			ElseIf item = SpinBox01.Name Then
 				TestItem = Plot.Legend.GroupOrder(GetCheckedListBox04().SelectedIndex + 1)
-				Plot.Legend.GLab(TestItem).VerticalSpace = SpinBox01.Value
+				Plot.Legend.GroupLabels(TestItem).VerticalSpace = SpinBox01.Value
 			ElseIf item = SpinBox02.Name Then
-				Plot.Legend.TLab(GroupIndexes(GetCheckedListBox01().SelectedIndex + 1)).VerticalSpace = SpinBox02.Value
+				Plot.Legend.TextLabels(GroupIndexes(GetCheckedListBox01().SelectedIndex + 1)).VerticalSpace = SpinBox02.Value
 			ElseIf item = SpinBox03.Name Then
-				Plot.Legend.VLab(_indexArrayC(GetCheckedListBox03().SelectedIndex + 1)).VerticalSpace = SpinBox03.Value
+				Plot.Legend.ValueLabels2(_indexArrayC(GetCheckedListBox03().SelectedIndex + 1)).VerticalSpace = SpinBox03.Value
 			ElseIf item = SpinBox04.Name Then
-				Plot.Legend.SLab(_indexArrayB(GetCheckedListBox02().SelectedIndex + 1)).VerticalSpace = SpinBox04.Value
+				Plot.Legend.SymbolLabels(_indexArrayB(GetCheckedListBox02().SelectedIndex + 1)).VerticalSpace = SpinBox04.Value
 			ElseIf item = SpinBox5.Name Then
-				Plot.Legend.TLab(0).Width = SpinBox5.Value
+				Plot.Legend.TextLabels(0).Width = SpinBox5.Value
 			ElseIf item = SpinBox24.Name Then
-				Plot.Legend.TLab(GroupIndexes(GetCheckedListBox01().SelectedIndex + 1)).Width = SpinBox24.Value
+				Plot.Legend.TextLabels(GroupIndexes(GetCheckedListBox01().SelectedIndex + 1)).Width = SpinBox24.Value
 			ElseIf item = SpinBox4.Name Then
-				Plot.Legend.TLab(0).Length = SpinBox4.Value
+				Plot.Legend.TextLabels(0).Length = SpinBox4.Value
 			ElseIf item = SpinBox32.Name Then
-				Plot.Legend.TLab(GroupIndexes(GetCheckedListBox01().SelectedIndex + 1)).Length = SpinBox32.Value
+				Plot.Legend.TextLabels(GroupIndexes(GetCheckedListBox01().SelectedIndex + 1)).Length = SpinBox32.Value
 			ElseIf item = SpinBox22.Name Then
-				Plot.Legend.VLab(0).Width = SpinBox22.Value
+				Plot.Legend.ValueLabels2(0).Width = SpinBox22.Value
 			ElseIf item = SpinBox09.Name Then
-				Plot.Legend.VLab(_indexArrayC(GetCheckedListBox03().SelectedIndex + 1)).Width = SpinBox09.Value
+				Plot.Legend.ValueLabels2(_indexArrayC(GetCheckedListBox03().SelectedIndex + 1)).Width = SpinBox09.Value
 			ElseIf item = SpinBox24.Name Then
-				Plot.Legend.VLab(0).Length = SpinBox24.Value
+				Plot.Legend.ValueLabels2(0).Length = SpinBox24.Value
 			ElseIf item = SpinBox07.Name Then
-				Plot.Legend.VLab(_indexArrayC(GetCheckedListBox03().SelectedIndex + 1)).Length = SpinBox07.Value
+				Plot.Legend.ValueLabels2(_indexArrayC(GetCheckedListBox03().SelectedIndex + 1)).Length = SpinBox07.Value
 			ElseIf item = SpinBox17.Name Then
-				Plot.PD.Margin(2) = SpinBox17.Value
+				Plot.PlotData.Margin(2) = SpinBox17.Value
 			ElseIf item = SpinBox22.Name Then
-				Plot.PD.Margin(3) = SpinBox22.Value
+				Plot.PlotData.Margin(3) = SpinBox22.Value
 			ElseIf item = SpinBox42.Name Then
-				Plot.PD.Margin(0) = SpinBox42.Value
+				Plot.PlotData.Margin(0) = SpinBox42.Value
 			ElseIf item = SpinBox33.Name Then
-				Plot.PD.Margin(1) = SpinBox33.Value
+				Plot.PlotData.Margin(1) = SpinBox33.Value
 			ElseIf item = SpinBox16.Name Then
-				Plot.PD.BackgroundTransparency = SpinBox16.Value
+				Plot.PlotData.BackgroundTransparency = SpinBox16.Value
 			ElseIf item = SpinBox14.Name Then
-				Plot.PD.InteriorTransparency = SpinBox14.Value
+				Plot.PlotData.InteriorTransparency = SpinBox14.Value
 			ElseIf item = SpinBox34.Name Then
 				Plot.Legend.Transparency = SpinBox34.Value
 			ElseIf item = SpinBox1().Name Then
-				Plot.Sun.NumXBins = SpinBox1().Value
+				Plot.SunFlower.NumXBins = SpinBox1().Value
 			ElseIf item = SpinBox2().Name Then
-				Plot.Sun.NumYBins = SpinBox2().Value
+				Plot.SunFlower.NumYBins = SpinBox2().Value
 			ElseIf item = SpinBox4().Name Then
-				Plot.Sun.NumZBins = SpinBox4().Value
+				Plot.SunFlower.NumZBins = SpinBox4().Value
 			ElseIf item = SpinBox3().Name Then
-				Plot.Sun.MaxPetals = SpinBox3().Value
+				Plot.SunFlower.MaxPetals = SpinBox3().Value
 			ElseIf item = SpinBox23.Name Then
 				' The flag is set before the size changes, and only the two example-size spinners
 				' set it.
 				_exRangeChanged = 1
-				Plot.Ex.NumGroups = SpinBox23.Value
+				Plot.DataLimits.NumGroups = SpinBox23.Value
 			ElseIf item = SpinBox13.Name Then
 				_exRangeChanged = 1
-				Plot.Ex.NumPointsPerGroup = SpinBox13.Value
+				Plot.DataLimits.NumPointsPerGroup = SpinBox13.Value
 			End If
 			' This redraw runs after every enabled change, even when the sender's name matches no
 			' branch and nothing was stored.

@@ -156,13 +156,13 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                 ' nothing selected, GroupIndexes(0) is read.
                 nIndex = GetCheckedListBox01().SelectedIndex + 1
                 nI = GroupIndexes(nIndex)
-                With Plot.Legend.TLab(nI)
+                With Plot.Legend.TextLabels(nI)
                     .ShowSymbols = LegendComboBox6.SelectedIndex
                 End With
             Case LegendComboBox7.Name
                 nIndex = GetCheckedListBox01().SelectedIndex + 1
                 nI = GroupIndexes(nIndex)
-                With Plot.Legend.TLab(nI)
+                With Plot.Legend.TextLabels(nI)
                     .LabelOrder = LegendComboBox7.SelectedIndex
                 End With
             Case ComboBoxNc9.Name
@@ -243,7 +243,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
         ' Defaults are applied before the labels are converted, so the input's labels replace the
         ' default labels rather than the other way round.
-        Plot.ApplyDefaults((_plotInput.SPL.PlotSubType), _plotInput.SPL.Agr)
+        Plot.ApplyDefaults((_plotInput.SPL.PlotSubType), _plotInput.SPL.Agreement)
         Reporting.AxisHelper.VBLabelsToTXLabels(Plot.Axis, _plotInput.SPL.Labels)
         ApplyPlotSubTypeLayout()
         ' _loadingDepth is 1 only while the controls are refilled. It is back at 0 before the plot

@@ -340,7 +340,7 @@ Partial Public NotInheritable Class DendroFrm
 
         ' Show is written into the model from the list's check state before the rest is read.
         ' Selecting a row therefore also saves whether that group is shown.
-        With _dendro.Legend.GLab(labNum)
+        With _dendro.Legend.GroupLabels(labNum)
             If show = False Then
                 .Show = 0
                 Panel102.Enabled = False
@@ -381,10 +381,10 @@ Partial Public NotInheritable Class DendroFrm
                 GetPanelG().Enabled = True
             End If
 
-            GetTextBoxD().Text = .X1
-            GetTextBoxB().Text = .X2
-            GetTextBoxC().Text = .Y1
-            GetTextBoxA().Text = .Y2
+            GetTextBoxD().Text = .X12
+            GetTextBoxB().Text = .X22
+            GetTextBoxC().Text = .Y12
+            GetTextBoxA().Text = .Y22
 
             ' The preview is drawn on the button returned by the getter, and that button is then
             ' passed back through SetSplitButtonA.

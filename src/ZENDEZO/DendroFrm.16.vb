@@ -9,7 +9,7 @@ Partial Public NotInheritable Class DendroFrm
 		' not) map one-to-one to the four radio buttons. On the first load these assignments run
 		' before OnOrientationChanged is attached below, so they cannot trigger it. On later loads
 		' the handler is already attached and may fire here.
-		If _dendro.PD.Orientation = 1 Then
+		If _dendro.PlotData.Orientation = 1 Then
 			If _dendro.Dendro.DistanceDirection = 0 Then
 				FourthRadio.Checked = True
 			Else
@@ -273,26 +273,26 @@ Partial Public NotInheritable Class DendroFrm
 		Call pUpdateLegendsTab(0)
 		Call pUpdateGraphsTab(0)
 
-		Call SetCheckBoxState(PlotAreaFrameCheck, PlotAreaFramePanel, _dendro.PD.ShowBackgroundFrame)
-		Call SetCheckBoxState(PlotAreaFillCheck, PlotAreaFillPanel, _dendro.PD.ShowBackgroundFill)
-		Call SetCheckBoxState(DataWindowFillCheck, DataWindowFillPanel, _dendro.PD.ShowInteriorFill)
+		Call SetCheckBoxState(PlotAreaFrameCheck, PlotAreaFramePanel, _dendro.PlotData.ShowBackgroundFrame)
+		Call SetCheckBoxState(PlotAreaFillCheck, PlotAreaFillPanel, _dendro.PlotData.ShowBackgroundFill)
+		Call SetCheckBoxState(DataWindowFillCheck, DataWindowFillPanel, _dendro.PlotData.ShowInteriorFill)
 
-		Call ApplyLineGroups(PlotAreaFrameBut, _dendro.PD.BackgroundFrame)
-		Call ApplyFillSettings(SplitButton2, _dendro.PD.BackgroundFill)
+		Call ApplyLineGroups(PlotAreaFrameBut, _dendro.PlotData.BackgroundFrame)
+		Call ApplyFillSettings(SplitButton2, _dendro.PlotData.BackgroundFill)
 		' The non-cluster fill uses the same ApplyFillSettings path as the plot background and
 		' interior fills.
 		Call ApplyFillSettings(PrintSplitButton, _dendro.Dendro.NonClusterFill)
-		Call ApplyFillSettings(SplitButton12, _dendro.PD.InteriorFill)
+		Call ApplyFillSettings(SplitButton12, _dendro.PlotData.InteriorFill)
 
-		Call SetSpinBoxValue(SpinBoxNC03, _dendro.PD.BackgroundTransparency)
-		Call SetSpinBoxValue(SpinBoxNC01, _dendro.PD.InteriorTransparency)
+		Call SetSpinBoxValue(SpinBoxNC03, _dendro.PlotData.BackgroundTransparency)
+		Call SetSpinBoxValue(SpinBoxNC01, _dendro.PlotData.InteriorTransparency)
 		Call SetSpinBoxValue(CountSpinBox, _dendro.Dendro.NonClusterTransparency)
 		' Margins are loaded in the order 2, 3, 0, 1. Each spin box is bound to a fixed index, not
 		' to its position in this sequence.
-		Call SetSpinBoxValue(NcSpinBox01, _dendro.PD.Margin(2))
-		Call SetSpinBoxValue(NcSpinBox02, _dendro.PD.Margin(3))
-		Call SetSpinBoxValue(NcSpinBox04, _dendro.PD.Margin(0))
-		Call SetSpinBoxValue(NcSpinBox03, _dendro.PD.Margin(1))
+		Call SetSpinBoxValue(NcSpinBox01, _dendro.PlotData.Margin(2))
+		Call SetSpinBoxValue(NcSpinBox02, _dendro.PlotData.Margin(3))
+		Call SetSpinBoxValue(NcSpinBox04, _dendro.PlotData.Margin(0))
+		Call SetSpinBoxValue(NcSpinBox03, _dendro.PlotData.Margin(1))
 
 		Call WireButtonClick(ExitButton)
 		Call WireButtonClick(BrowseButton)
@@ -302,8 +302,8 @@ Partial Public NotInheritable Class DendroFrm
 		Call SetCheckBoxState(ShowCheckBox, SidePanel, _dendro.Dendro.ShowNonClusterLine)
 		Call SetCheckBoxState(EnableCheckBox, FooterPanel, _dendro.Dendro.ShowNonClusterFill)
 
-		Call SetSpinBoxValue(StepSpinBox, _dendro.PD.DataHeight)
-		Call SetSpinBoxValue(MaxValueSpinBox, _dendro.PD.DataWidth)
+		Call SetSpinBoxValue(StepSpinBox, _dendro.PlotData.DataHeight)
+		Call SetSpinBoxValue(MaxValueSpinBox, _dendro.PlotData.DataWidth)
 
 		' These three panels are disabled on every load, whatever the settings read here.
 		PanelThree.Enabled = False
@@ -327,15 +327,15 @@ Partial Public NotInheritable Class DendroFrm
 		Call SetCheckBoxState(CheckBoxNC01, Panel42, _dendro.Legend.ShowFrame)
 		Call SetCheckBoxState(ShowLabelsCheckBox2, ChartPanel2, _dendro.Legend.ShowFill)
 		Call SetCheckBoxState(CheckBoxControl4, PanelControl5, PanelFourth, _dendro.Legend.ShowGroups)
-		Call SetCheckBoxState(CheckBoxControl6, _dendro.Legend.GLab(1).NewColumn)
-		Call SetCheckBoxState(CheckBoxControl2, _dendro.Legend.VLab(1).NewColumn)
-		Call SetCheckBoxState(CheckBoxControl3, _dendro.Legend.SLab(1).NewColumn)
-		Call SetCheckBoxState(CheckBoxSecond, PanelFirst, _dendro.Legend.GLab(1).ShowVertSpace)
-		Call SetCheckBoxState(CheckBoxThird, PanelSecond, _dendro.Legend.VLab(1).ShowVertSpace)
-		Call SetCheckBoxState(CheckBoxFourth, PanelThird, _dendro.Legend.SLab(1).ShowVertSpace)
-		Call SetCheckBoxState(CheckBoxFifth, PanelFifth, _dendro.Legend.GLab(1).CustomTitle)
-		Call SetCheckBoxState(CheckBoxSixth, PanelSixth, _dendro.Legend.VLab(1).CustomTitle)
-		Call SetCheckBoxState(CheckBoxSeventh, PanelSeventh, _dendro.Legend.SLab(1).CustomTitle)
+		Call SetCheckBoxState(CheckBoxControl6, _dendro.Legend.GroupLabels(1).NewColumn)
+		Call SetCheckBoxState(CheckBoxControl2, _dendro.Legend.ValueLabels2(1).NewColumn)
+		Call SetCheckBoxState(CheckBoxControl3, _dendro.Legend.SymbolLabels(1).NewColumn)
+		Call SetCheckBoxState(CheckBoxSecond, PanelFirst, _dendro.Legend.GroupLabels(1).ShowVertSpace)
+		Call SetCheckBoxState(CheckBoxThird, PanelSecond, _dendro.Legend.ValueLabels2(1).ShowVertSpace)
+		Call SetCheckBoxState(CheckBoxFourth, PanelThird, _dendro.Legend.SymbolLabels(1).ShowVertSpace)
+		Call SetCheckBoxState(CheckBoxFifth, PanelFifth, _dendro.Legend.GroupLabels(1).CustomTitle)
+		Call SetCheckBoxState(CheckBoxSixth, PanelSixth, _dendro.Legend.ValueLabels2(1).CustomTitle)
+		Call SetCheckBoxState(CheckBoxSeventh, PanelSeventh, _dendro.Legend.SymbolLabels(1).CustomTitle)
 
 		Dim TitleStr1 As String
 		TitleStr1 = Reporting.StringTable.ReadString(60160)
@@ -365,8 +365,8 @@ Partial Public NotInheritable Class DendroFrm
 		' loaded, and before the legend spin boxes and combo indexes below.
 		Call pCheckDefaultCaptions()
 
-		Call SetSpinBoxValue(DepthSpinBox, _dendro.Ex.Cutoff)
-		Call SetSpinBoxValue(FontSizeSpinBox, _dendro.Ex.NumRows)
+		Call SetSpinBoxValue(DepthSpinBox, _dendro.Extents.Cutoff)
+		Call SetSpinBoxValue(FontSizeSpinBox, _dendro.Extents.NumRows)
 
 		Call WireButtonClick(ExtraLegendButton)
 		Call WireButtonClick(ButtonThird)
@@ -403,7 +403,7 @@ Partial Public NotInheritable Class DendroFrm
 
 		' Ex.LinkType is one-based like Axis.Scale, so LinkType 2 selects item 1. The legend
 		' values in the calls below are passed through unchanged as zero-based indexes.
-		Call InitComboBoxIndex(ModeComboBox, LinkTypeItems, _dendro.Ex.LinkType - 1)
+		Call InitComboBoxIndex(ModeComboBox, LinkTypeItems, _dendro.Extents.LinkType - 1)
 		Call InitComboBoxIndex(ComboBoxControl3, SymDisplayItems, _dendro.Legend.GLabSymDisplayType)
 		Call InitComboBoxIndex(ComboBoxControl2, ActualSizeItems, _dendro.Legend.GLabUseActualSymSize)
 		Call InitComboBoxIndex(ComboBoxControl4, SquaresItems, _dendro.Legend.SLabDisplayAsSquares)
@@ -429,36 +429,36 @@ Partial Public NotInheritable Class DendroFrm
 			PanelNine.Enabled = True
 		End If
 
-		Call SetSpinBoxValue(SpinBoxFirst, _dendro.Legend.GLab(1).VerticalSpace)
-		Call SetSpinBoxValue(SpinBoxSecond, _dendro.Legend.VLab(1).VerticalSpace)
-		Call SetSpinBoxValue(SpinBoxThird, _dendro.Legend.SLab(1).VerticalSpace)
-		Call SetSpinBoxValue(SpinBox4, _dendro.Legend.GLab(0).SymbolSize)
-		Call SetSpinBoxValue(SpinBoxB, _dendro.Legend.GLab(1).SymbolSize)
-		Call SetSpinBoxValue(SpinBoxControl10, _dendro.Legend.SLab(0).SymbolSize)
-		Call SetSpinBoxValue(SpinBoxControl9, _dendro.Legend.SLab(1).SymbolSize)
-		Call SetSpinBoxValue(SpinBoxThree, _dendro.Legend.VLab(0).Width)
-		Call SetSpinBoxValue(SpinBoxFour, _dendro.Legend.VLab(0).Length)
-		Call SetSpinBoxValue(SpinBoxTwo, _dendro.Legend.VLab(1).Width)
-		Call SetSpinBoxValue(SpinBoxOne, _dendro.Legend.VLab(1).Length)
+		Call SetSpinBoxValue(SpinBoxFirst, _dendro.Legend.GroupLabels(1).VerticalSpace)
+		Call SetSpinBoxValue(SpinBoxSecond, _dendro.Legend.ValueLabels2(1).VerticalSpace)
+		Call SetSpinBoxValue(SpinBoxThird, _dendro.Legend.SymbolLabels(1).VerticalSpace)
+		Call SetSpinBoxValue(SpinBox4, _dendro.Legend.GroupLabels(0).SymbolSize)
+		Call SetSpinBoxValue(SpinBoxB, _dendro.Legend.GroupLabels(1).SymbolSize)
+		Call SetSpinBoxValue(SpinBoxControl10, _dendro.Legend.SymbolLabels(0).SymbolSize)
+		Call SetSpinBoxValue(SpinBoxControl9, _dendro.Legend.SymbolLabels(1).SymbolSize)
+		Call SetSpinBoxValue(SpinBoxThree, _dendro.Legend.ValueLabels2(0).Width)
+		Call SetSpinBoxValue(SpinBoxFour, _dendro.Legend.ValueLabels2(0).Length)
+		Call SetSpinBoxValue(SpinBoxTwo, _dendro.Legend.ValueLabels2(1).Width)
+		Call SetSpinBoxValue(SpinBoxOne, _dendro.Legend.ValueLabels2(1).Length)
 
-		Call SetTextBoxValue(1, TextBoxFirst, _dendro.Legend.GLab(1).Title.Text)
-		Call SetTextBoxValue(1, TextBoxSecond, _dendro.Legend.VLab(1).Title.Text)
-		Call SetTextBoxValue(1, TextBoxThird, _dendro.Legend.SLab(1).Title.Text)
-		Call SetTextBoxValue(1, TextBox6, _dendro.Legend.GLab(1).TxT.Text)
-		Call SetTextBoxValue(1, TextBoxOne, _dendro.Legend.VLab(1).TxT.Text)
-		Call SetTextBoxValue(1, TextBoxTwo, _dendro.Legend.SLab(1).TxT.Text)
+		Call SetTextBoxValue(1, TextBoxFirst, _dendro.Legend.GroupLabels(1).Title.Text)
+		Call SetTextBoxValue(1, TextBoxSecond, _dendro.Legend.ValueLabels2(1).Title.Text)
+		Call SetTextBoxValue(1, TextBoxThird, _dendro.Legend.SymbolLabels(1).Title.Text)
+		Call SetTextBoxValue(1, TextBox6, _dendro.Legend.GroupLabels(1).TxT.Text)
+		Call SetTextBoxValue(1, TextBoxOne, _dendro.Legend.ValueLabels2(1).TxT.Text)
+		Call SetTextBoxValue(1, TextBoxTwo, _dendro.Legend.SymbolLabels(1).TxT.Text)
 
-		Call SetCheckBoxState(CheckBox2, Panel8, _dendro.Legend.GLab(1).CustomFont)
-		Call SetCheckBoxState(CheckBox1, Panel9, _dendro.Legend.GLab(1).CustomLabel)
-		Call SetCheckBoxState(CheckBox3, Panel7, _dendro.Legend.GLab(1).CustomLayout)
-		Call SetCheckBoxState(CheckBoxControl1, PanelControl4, _dendro.Legend.GLab(1).CustomSize)
-		Call SetCheckBoxState(CheckBoxFour, PanelSeven, _dendro.Legend.VLab(1).CustomFont)
-		Call SetCheckBoxState(CheckBoxThree, PanelSix, _dendro.Legend.VLab(1).CustomLayout)
-		Call SetCheckBoxState(CheckBoxTwo, PanelFive, _dendro.Legend.VLab(1).CustomWidth)
-		Call SetCheckBoxState(CheckBoxOne, PanelFour, _dendro.Legend.VLab(1).CustomLength)
-		Call SetCheckBoxState(CheckBoxSix, PanelThirteen, _dendro.Legend.SLab(1).CustomFont)
-		Call SetCheckBoxState(CheckBoxFive, PanelTwelve, _dendro.Legend.SLab(1).CustomLayout)
-		Call SetCheckBoxState(CheckBoxControl5, PanelControl6, _dendro.Legend.SLab(1).CustomSize)
+		Call SetCheckBoxState(CheckBox2, Panel8, _dendro.Legend.GroupLabels(1).CustomFont)
+		Call SetCheckBoxState(CheckBox1, Panel9, _dendro.Legend.GroupLabels(1).CustomLabel)
+		Call SetCheckBoxState(CheckBox3, Panel7, _dendro.Legend.GroupLabels(1).CustomLayout)
+		Call SetCheckBoxState(CheckBoxControl1, PanelControl4, _dendro.Legend.GroupLabels(1).CustomSize)
+		Call SetCheckBoxState(CheckBoxFour, PanelSeven, _dendro.Legend.ValueLabels2(1).CustomFont)
+		Call SetCheckBoxState(CheckBoxThree, PanelSix, _dendro.Legend.ValueLabels2(1).CustomLayout)
+		Call SetCheckBoxState(CheckBoxTwo, PanelFive, _dendro.Legend.ValueLabels2(1).CustomWidth)
+		Call SetCheckBoxState(CheckBoxOne, PanelFour, _dendro.Legend.ValueLabels2(1).CustomLength)
+		Call SetCheckBoxState(CheckBoxSix, PanelThirteen, _dendro.Legend.SymbolLabels(1).CustomFont)
+		Call SetCheckBoxState(CheckBoxFive, PanelTwelve, _dendro.Legend.SymbolLabels(1).CustomLayout)
+		Call SetCheckBoxState(CheckBoxControl5, PanelControl6, _dendro.Legend.SymbolLabels(1).CustomSize)
 
 		Call SetSpinBoxValue(SpinBoxControl8, _dendro.Legend.MarginInside(0))
 		Call SetSpinBoxValue(SpinBoxControl7, _dendro.Legend.MarginInside(1))

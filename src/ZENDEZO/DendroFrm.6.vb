@@ -51,19 +51,19 @@ Namespace ZENDEZO
                         ' Orientation swaps the code between the axis pairs. With orientation 0,
                         ' axes 0 and 1 get 12 and axes 2 and 3 get 10; any other orientation
                         ' reverses this.
-                        If _dendro.PD.Orientation = 0 Then Ax = 12 Else Ax = 10
+                        If _dendro.PlotData.Orientation = 0 Then Ax = 12 Else Ax = 10
                         AxisHelper.EditTextLine(0, Ax, "", _dendro.Axis(0).Label, FormType)
                     Case Button12.Name
                         _chartIndex = 110
-                        If _dendro.PD.Orientation = 0 Then Ax = 12 Else Ax = 10
+                        If _dendro.PlotData.Orientation = 0 Then Ax = 12 Else Ax = 10
                         AxisHelper.EditTextLine(1, Ax, "", _dendro.Axis(1).Label, FormType)
                     Case Button01.Name
                         _chartIndex = 111
-                        If _dendro.PD.Orientation = 0 Then Ax = 10 Else Ax = 12
+                        If _dendro.PlotData.Orientation = 0 Then Ax = 10 Else Ax = 12
                         AxisHelper.EditTextLine(2, Ax, "", _dendro.Axis(2).Label, FormType)
                     Case Button10.Name
                         _chartIndex = 112
-                        If _dendro.PD.Orientation = 0 Then Ax = 10 Else Ax = 12
+                        If _dendro.PlotData.Orientation = 0 Then Ax = 10 Else Ax = 12
                         AxisHelper.EditTextLine(3, Ax, "", _dendro.Axis(3).Label, FormType)
                     Case Button07.Name
                         _chartIndex = 113
@@ -76,12 +76,12 @@ Namespace ZENDEZO
                     Case Button16.Name
                         ' Reference labels on axes 0 and 1 always use 13. On axes 2 and 3 they use
                         ' 13 only when orientation is 0, and 3 otherwise.
-                        If _dendro.PD.Orientation = 0 Then Ax = 13 Else Ax = 3
+                        If _dendro.PlotData.Orientation = 0 Then Ax = 13 Else Ax = 3
                         _chartIndex = 115
                         AxisHelper.EditTextLine(2, Ax, "", _dendro.Axis(2).Ref.Label, FormType)
                     Case Button08.Name
                         _chartIndex = 116
-                        If _dendro.PD.Orientation = 0 Then Ax = 13 Else Ax = 3
+                        If _dendro.PlotData.Orientation = 0 Then Ax = 13 Else Ax = 3
                         AxisHelper.EditTextLine(3, Ax, "", _dendro.Axis(3).Ref.Label, FormType)
                     Case Button09.Name
                         _chartIndex = 117
@@ -95,66 +95,66 @@ Namespace ZENDEZO
                     ' ButtonNc4 both edit Labs.Title1(2).
                     Case ButtonNc4.Name
                         _chartIndex = 1
-                        AxisHelper.EditTextLineButton(ButtonNc4, _dendro.Labs.Title1(2), "", FormType)
+                        AxisHelper.EditTextFormat(ButtonNc4, _dendro.Labs.Title1(2), "", FormType)
                     Case ButtonNc6.Name
                         _chartIndex = 2
-                        AxisHelper.EditTextLineButton(ButtonNc6, _dendro.Labs.Title2(2), "", FormType)
+                        AxisHelper.EditTextFormat(ButtonNc6, _dendro.Labs.Title2(2), "", FormType)
                     Case ButtonNc7.Name
                         _chartIndex = 3
-                        AxisHelper.EditTextLineButton(ButtonNc7, _dendro.Labs.Title1(3), "", FormType)
+                        AxisHelper.EditTextFormat(ButtonNc7, _dendro.Labs.Title1(3), "", FormType)
                     Case ButtonNc5.Name
                         _chartIndex = 4
-                        AxisHelper.EditTextLineButton(ButtonNc5, _dendro.Labs.Title2(3), "", FormType)
+                        AxisHelper.EditTextFormat(ButtonNc5, _dendro.Labs.Title2(3), "", FormType)
                     Case NcButton11.Name
                         _chartIndex = 5
-                        AxisHelper.EditTextLineButton(NcButton11, _dendro.Labs.Title1(0), "", FormType)
+                        AxisHelper.EditTextFormat(NcButton11, _dendro.Labs.Title1(0), "", FormType)
                     Case NcButton09.Name
                         _chartIndex = 6
-                        AxisHelper.EditTextLineButton(NcButton09, _dendro.Labs.Title2(0), "", FormType)
+                        AxisHelper.EditTextFormat(NcButton09, _dendro.Labs.Title2(0), "", FormType)
                     Case NcButton07.Name
                         _chartIndex = 7
-                        AxisHelper.EditTextLineButton(NcButton07, _dendro.Labs.Title1(1), "", FormType)
+                        AxisHelper.EditTextFormat(NcButton07, _dendro.Labs.Title1(1), "", FormType)
                     Case NcButton05.Name
                         _chartIndex = 8
-                        AxisHelper.EditTextLineButton(NcButton05, _dendro.Labs.Title2(1), "", FormType)
+                        AxisHelper.EditTextFormat(NcButton05, _dendro.Labs.Title2(1), "", FormType)
                     Case ButtonNc3.Name
                         _chartIndex = 9
-                        AxisHelper.EditTextLineButton(ButtonNc3, _dendro.Legend.Label, "", FormType)
+                        AxisHelper.EditTextFormat(ButtonNc3, _dendro.Legend.Label, "", FormType)
                     Case ButtonFirst.Name
                         _chartIndex = 34
-                        AxisHelper.EditTextLineButton(ButtonFirst, _dendro.Legend.Label2, "", FormType)
+                        AxisHelper.EditTextFormat(ButtonFirst, _dendro.Legend.Label2, "", FormType)
 
                     Case ButtonNc13.Name
                         _chartIndex = 10
-                        AxisHelper.EditTextLineButton(ButtonNc13, _dendro.Axis(0).Ref.Label, "", FormType)
+                        AxisHelper.EditTextFormat(ButtonNc13, _dendro.Axis(0).Ref.Label, "", FormType)
                     Case Button15.Name
                         _chartIndex = 11
-                        AxisHelper.EditTextLineButton(Button15, _dendro.Axis(1).Ref.Label, "", FormType)
+                        AxisHelper.EditTextFormat(Button15, _dendro.Axis(1).Ref.Label, "", FormType)
                     Case Button17.Name
                         _chartIndex = 12
-                        AxisHelper.EditTextLineButton(Button17, _dendro.Axis(2).Ref.Label, "", FormType)
+                        AxisHelper.EditTextFormat(Button17, _dendro.Axis(2).Ref.Label, "", FormType)
                     Case ButtonNc14.Name
                         _chartIndex = 13
-                        AxisHelper.EditTextLineButton(ButtonNc14, _dendro.Axis(3).Ref.Label, "", FormType)
+                        AxisHelper.EditTextFormat(ButtonNc14, _dendro.Axis(3).Ref.Label, "", FormType)
                     Case ButtonNc8.Name
                         _chartIndex = 14
-                        AxisHelper.EditTextLineButton(ButtonNc8, _dendro.Axis(0).Label, "", FormType)
+                        AxisHelper.EditTextFormat(ButtonNc8, _dendro.Axis(0).Label, "", FormType)
                     Case Button13.Name
                         _chartIndex = 15
-                        AxisHelper.EditTextLineButton(Button13, _dendro.Axis(1).Label, "", FormType)
+                        AxisHelper.EditTextFormat(Button13, _dendro.Axis(1).Label, "", FormType)
                     Case ButtonNc9.Name
                         _chartIndex = 16
-                        AxisHelper.EditTextLineButton(ButtonNc9, _dendro.Axis(2).Label, "", FormType)
+                        AxisHelper.EditTextFormat(ButtonNc9, _dendro.Axis(2).Label, "", FormType)
                     Case Button11.Name
                         _chartIndex = 17
-                        AxisHelper.EditTextLineButton(Button11, _dendro.Axis(3).Label, "", FormType)
+                        AxisHelper.EditTextFormat(Button11, _dendro.Axis(3).Label, "", FormType)
                     Case Button4.Name
                         _chartIndex = 18
-                        AxisHelper.EditTextLineButton(Button4, _dendro.Legend.GLab(0).TxT, "", FormType)
+                        AxisHelper.EditTextFormat(Button4, _dendro.Legend.GroupLabels(0).TxT, "", FormType)
                     Case Button6.Name
                         _chartIndex = 19
                         ' Uses entry 0 of GLab, not the selected group.
-                        AxisHelper.EditTextLine(2, 3, "", _dendro.Legend.GLab(0).TxT, FormType)
+                        AxisHelper.EditTextLine(2, 3, "", _dendro.Legend.GroupLabels(0).TxT, FormType)
                     Case Button5.Name
                         _chartIndex = 20
                         ' List rows are 0-based, and GroupOrder is read 1-based to get the GLab
@@ -162,68 +162,68 @@ Namespace ZENDEZO
                         ' SelectedIndex 1 reads GroupOrder(2). With no selection the index is -1,
                         ' which reads GroupOrder(0).
                         Ax = _dendro.Legend.GroupOrder(CheckedListThird.SelectedIndex + 1)
-                        AxisHelper.EditTextLine(2, 3, "Group" + Ax.ToString + " Symbol ", _dendro.Legend.GLab(Ax).TxT, FormType)
+                        AxisHelper.EditTextLine(2, 3, "Group" + Ax.ToString + " Symbol ", _dendro.Legend.GroupLabels(Ax).TxT, FormType)
                     Case ButtonA.Name
                         _chartIndex = 21
                         Ax = _dendro.Legend.GroupOrder(CheckedListThird.SelectedIndex + 1)
-                        AxisHelper.EditTextLineButton(ButtonA, _dendro.Legend.GLab(Ax).TxT, "Group" + Ax.ToString + " Symbol-Title ", FormType)
+                        AxisHelper.EditTextFormat(ButtonA, _dendro.Legend.GroupLabels(Ax).TxT, "Group" + Ax.ToString + " Symbol-Title ", FormType)
                     Case Button8.Name
                         _chartIndex = 26
-                        AxisHelper.EditTextLineButton(Button8, _dendro.Legend.VLab(0).TxT, "", FormType)
+                        AxisHelper.EditTextFormat(Button8, _dendro.Legend.ValueLabels2(0).TxT, "", FormType)
                     Case ButtonFour.Name
                         _chartIndex = 27
                         ' _vLabIndexes maps rows of CheckedListSecond to VLab indexes in the same
                         ' 1-based way.
                         Ax = _vLabIndexes(CheckedListSecond.SelectedIndex + 1)
-                        AxisHelper.EditTextLineButton(ButtonFour, _dendro.Legend.VLab(Ax).TxT, "Group" + Ax.ToString + " Symbol-Title ", FormType)
+                        AxisHelper.EditTextFormat(ButtonFour, _dendro.Legend.ValueLabels2(Ax).TxT, "Group" + Ax.ToString + " Symbol-Title ", FormType)
                     Case Button7.Name
                         _chartIndex = 28
-                        AxisHelper.EditTextLine(2, 3, "", _dendro.Legend.VLab(0).TxT, FormType)
+                        AxisHelper.EditTextLine(2, 3, "", _dendro.Legend.ValueLabels2(0).TxT, FormType)
                     Case ButtonThree.Name
                         _chartIndex = 29
                         Ax = _vLabIndexes(CheckedListSecond.SelectedIndex + 1)
-                        AxisHelper.EditTextLine(2, 3, "Group" + Ax.ToString + " Symbol ", _dendro.Legend.VLab(Ax).TxT, FormType)
+                        AxisHelper.EditTextLine(2, 3, "Group" + Ax.ToString + " Symbol ", _dendro.Legend.ValueLabels2(Ax).TxT, FormType)
                     Case ButtonTwo.Name
                         _chartIndex = 30
-                        AxisHelper.EditTextLineButton(ButtonTwo, _dendro.Legend.SLab(0).TxT, "", FormType)
+                        AxisHelper.EditTextFormat(ButtonTwo, _dendro.Legend.SymbolLabels(0).TxT, "", FormType)
                     Case ButtonSix.Name
                         _chartIndex = 31
                         ' _dendroOrderC maps rows of CheckedListFirst to SLab indexes.
                         Ax = _dendroOrderC(CheckedListFirst.SelectedIndex + 1)
-                        AxisHelper.EditTextLineButton(ButtonSix, _dendro.Legend.SLab(Ax).TxT, "Group" + Ax.ToString + " Symbol-Title ", FormType)
+                        AxisHelper.EditTextFormat(ButtonSix, _dendro.Legend.SymbolLabels(Ax).TxT, "Group" + Ax.ToString + " Symbol-Title ", FormType)
                     Case ButtonOne.Name
                         _chartIndex = 32
-                        AxisHelper.EditTextLine(2, 3, "", _dendro.Legend.SLab(0).TxT, FormType)
+                        AxisHelper.EditTextLine(2, 3, "", _dendro.Legend.SymbolLabels(0).TxT, FormType)
                     Case ButtonFive.Name
                         _chartIndex = 33
                         Ax = _dendroOrderC(CheckedListFirst.SelectedIndex + 1)
-                        AxisHelper.EditTextLine(2, 3, "Group" + Ax.ToString + " Symbol ", _dendro.Legend.SLab(Ax).TxT, FormType)
+                        AxisHelper.EditTextLine(2, 3, "Group" + Ax.ToString + " Symbol ", _dendro.Legend.SymbolLabels(Ax).TxT, FormType)
 
                     Case ButtonThird.Name
                         _chartIndex = 35
                         Ax = _dendro.Legend.GroupOrder(CheckedListThird.SelectedIndex + 1)
-                        AxisHelper.EditTextLineButton(ButtonThird, _dendro.Legend.GLab(Ax).Title, "", FormType)
+                        AxisHelper.EditTextFormat(ButtonThird, _dendro.Legend.GroupLabels(Ax).Title, "", FormType)
                     Case ButtonSecond.Name
                         _chartIndex = 36
                         Ax = _dendro.Legend.GroupOrder(CheckedListThird.SelectedIndex + 1)
-                        AxisHelper.EditTextLine(2, 3, "Group" + Ax.ToString + " Title   ", _dendro.Legend.GLab(Ax).Title, FormType)
+                        AxisHelper.EditTextLine(2, 3, "Group" + Ax.ToString + " Title   ", _dendro.Legend.GroupLabels(Ax).Title, FormType)
 
                     Case ButtonFifth.Name
                         _chartIndex = 39
                         Ax = _vLabIndexes(CheckedListSecond.SelectedIndex + 1)
-                        AxisHelper.EditTextLineButton(ButtonFifth, _dendro.Legend.VLab(Ax).Title, "", FormType)
+                        AxisHelper.EditTextFormat(ButtonFifth, _dendro.Legend.ValueLabels2(Ax).Title, "", FormType)
                     Case ButtonFourth.Name
                         _chartIndex = 40
                         Ax = _vLabIndexes(CheckedListSecond.SelectedIndex + 1)
-                        AxisHelper.EditTextLine(2, 3, "Group" + Ax.ToString + " Title   ", _dendro.Legend.VLab(Ax).Title, FormType)
+                        AxisHelper.EditTextLine(2, 3, "Group" + Ax.ToString + " Title   ", _dendro.Legend.ValueLabels2(Ax).Title, FormType)
                     Case ButtonSeventh.Name
                         _chartIndex = 41
                         Ax = _dendroOrderC(CheckedListFirst.SelectedIndex + 1)
-                        AxisHelper.EditTextLineButton(ButtonFifth, _dendro.Legend.SLab(Ax).Title, "", FormType)
+                        AxisHelper.EditTextFormat(ButtonFifth, _dendro.Legend.SymbolLabels(Ax).Title, "", FormType)
                     Case ButtonSixth.Name
                         _chartIndex = 42
                         Ax = _dendroOrderC(CheckedListFirst.SelectedIndex + 1)
-                        AxisHelper.EditTextLine(2, 3, "Group" + Ax.ToString + " Title   ", _dendro.Legend.SLab(Ax).Title, FormType)
+                        AxisHelper.EditTextLine(2, 3, "Group" + Ax.ToString + " Title   ", _dendro.Legend.SymbolLabels(Ax).Title, FormType)
 
                     Case ButtonNc11.Name
                         _chartIndex = 201
@@ -268,7 +268,7 @@ Namespace ZENDEZO
                         PlotFormFactory.ShowAxisExtendDialog(_dendro.Meta, "", FormType)
                     Case Button2.Name
                         _chartIndex = 321
-                        AxisHelper.EditTextLineButton(Button2, _dendro.Labs.Comments(CheckedListSixth.SelectedIndex + 1), "", FormType)
+                        AxisHelper.EditTextFormat(Button2, _dendro.Labs.Comments(CheckedListSixth.SelectedIndex + 1), "", FormType)
                     Case ExitButton.Name
                         _chartIndex = 557
                         AxisHelper.ShowLineFormDialog("", _dendro.Dendro.ClusterLine.Line, _dendro.Dendro.ClusterLine.LineAddEnds, FormType)
@@ -287,10 +287,10 @@ Namespace ZENDEZO
                         ReDim Preserve _dendro.Line(_dendro.NumLines)
                         With _dendro.Line(_dendro.NumLines)
                             .Active = 1
-                            .X1 = _dendro.Axis(2).Ref.Minimum
-                            .X2 = _dendro.Axis(2).Ref.Maximum
-                            .Y1 = _dendro.Axis(0).Ref.Minimum
-                            .Y2 = _dendro.Axis(0).Ref.Maximum
+                            .X12 = _dendro.Axis(2).Ref.Minimum
+                            .X22 = _dendro.Axis(2).Ref.Maximum
+                            .Y12 = _dendro.Axis(0).Ref.Minimum
+                            .Y22 = _dendro.Axis(0).Ref.Maximum
                             .Line = CType(_dendro.Line(_dendro.NumLines - 1).Line.Clone, LegendStructures.LineGroupsStructure)
                         End With
                         ' VLab is rebuilt below with a plain ReDim, which clears it, so every
@@ -300,25 +300,25 @@ Namespace ZENDEZO
                         Dim cnt As Integer = _dendro.Legend.NumVLab
                         Dim lgSymbol(cnt) As LegendStructures.LegendGroupType
                         For i = 0 To _dendro.Legend.NumVLab
-                            lgSymbol(i) = CType(_dendro.Legend.VLab(i).Clone, LegendStructures.LegendGroupType)
+                            lgSymbol(i) = CType(_dendro.Legend.ValueLabels2(i).Clone, LegendStructures.LegendGroupType)
                         Next
 
                         _dendro.Legend.NumVLab = _dendro.NumLines + _dendro.NumExtraLines
-                        ReDim _dendro.Legend.VLab(_dendro.Legend.NumVLab)
+                        ReDim _dendro.Legend.ValueLabels2(_dendro.Legend.NumVLab)
 
                         Dim added As Integer = 0
                         For i = 0 To _dendro.NumLines
                             If i < _dendro.NumLines Then
-                                _dendro.Legend.VLab(i) = CType(lgSymbol(i).Clone, LegendStructures.LegendGroupType)
+                                _dendro.Legend.ValueLabels2(i) = CType(lgSymbol(i).Clone, LegendStructures.LegendGroupType)
                             Else
                                 ' Only the new line's slot gets a freshly configured legend group.
-                                PlotRenderer3.ConfigureLegendGroup(3, _dendro.NumLines, _dendro.Legend.VLab(i))
+                                PlotRenderer3.ConfigureLegendGroup(3, _dendro.NumLines, _dendro.Legend.ValueLabels2(i))
                             End If
                             added += 1
                         Next
                         ' Extra-line entries shift up by one slot to make room for the new line.
                         For i = 1 To _dendro.NumExtraLines
-                            _dendro.Legend.VLab(i + _dendro.NumLines) = CType(lgSymbol(i + _dendro.NumLines - 1).Clone, LegendStructures.LegendGroupType)
+                            _dendro.Legend.ValueLabels2(i + _dendro.NumLines) = CType(lgSymbol(i + _dendro.NumLines - 1).Clone, LegendStructures.LegendGroupType)
                         Next
                         ' Row NumLines - 1 in the 0-based lists is the line just added.
                         PopulateLineList(_dendro.NumLines - 1)
@@ -330,7 +330,7 @@ Namespace ZENDEZO
                         ' one. The same index is removed from Line and VLab so they stay aligned.
                         If _dendro.NumLines > 1 And i >= 0 Then
                             PlotFormFactory.RemoveArrayItem(_dendro.NumLines, i, _dendro.Line)
-                            PlotFormFactory.RemoveArrayItem(_dendro.Legend.NumVLab, i, _dendro.Legend.VLab)
+                            PlotFormFactory.RemoveArrayItem(_dendro.Legend.NumVLab, i, _dendro.Legend.ValueLabels2)
 
                             PopulateLineList(_dendro.NumLines - 1)
                             PopulateVerticalLabelList(_dendro.NumLines - 1)
@@ -385,8 +385,8 @@ Namespace ZENDEZO
                         ' SLab is resized to match the symbol references, and only the new slot is
                         ' configured.
                         _dendro.Legend.NumSLab = _dendro.ExtraSymbols.NumRefs
-                        ReDim Preserve _dendro.Legend.SLab(_dendro.ExtraSymbols.NumRefs)
-                        PlotRenderer3.ConfigureLegendGroup(4, _dendro.ExtraSymbols.NumRefs, _dendro.Legend.SLab(_dendro.ExtraSymbols.NumRefs))
+                        ReDim Preserve _dendro.Legend.SymbolLabels(_dendro.ExtraSymbols.NumRefs)
+                        PlotRenderer3.ConfigureLegendGroup(4, _dendro.ExtraSymbols.NumRefs, _dendro.Legend.SymbolLabels(_dendro.ExtraSymbols.NumRefs))
                         PopulateRefList(Ax)
                         PopulateSymbolList(_dendro.ExtraSymbols.NumRefs)
 
@@ -404,7 +404,7 @@ Namespace ZENDEZO
                             PlotFormFactory.RemoveArrayItem(_dendro.ExtraSymbols.NumGroups, Ax, _dendro.ExtraSymbols.Group)
                             PlotFormFactory.RemoveArrayItem(_dendro.ExtraSymbols.NumRefs, Ax, _dendro.ExtraSymbols.Ref)
                             PlotFormFactory.RemoveArrayItem(i, Ax, _dendro.ExtraSymbols.Value)
-                            PlotFormFactory.RemoveArrayItem(_dendro.Legend.NumSLab, Ax, _dendro.Legend.SLab)
+                            PlotFormFactory.RemoveArrayItem(_dendro.Legend.NumSLab, Ax, _dendro.Legend.SymbolLabels)
                             PopulateRefList(j)
                             PopulateSymbolList(j)
                         End If

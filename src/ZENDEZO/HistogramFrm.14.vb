@@ -49,7 +49,7 @@ Namespace ZENDEZO
 			Select Case _histogram.GroupType
 				Case 100
 					cbo = GetComboBoxSelector()
-					SetComboBoxSelectedIndex(cbo, StringTable.ReadString(207083), _histogram.HP.HistoType)
+					SetComboBoxSelectedIndex(cbo, StringTable.ReadString(207083), _histogram.HistoParameters.HistoType)
 					ComboBoxSelector = cbo
 				Case 1
 					GetComboBoxSelector().Visible = False
@@ -57,7 +57,7 @@ Namespace ZENDEZO
 			End Select
 
 			chk = CheckBoxTwo
-			SyncCheckBoxState(chk, _histogram.HP.CumulativeScale)
+			SyncCheckBoxState(chk, _histogram.HistoParameters.CumulativeScale)
 			CheckBoxTwo = chk
 
 			' Bins
@@ -65,33 +65,33 @@ Namespace ZENDEZO
 			radioOne = GetRadioButtonOne()
 			radioThree = GetRadioButtonThree()
 			radioTwo = GetRadioButtonTwo()
-			SetRadioGroupChecked(radioOne, radioThree, radioTwo, _histogram.HP.BinType)
+			SetRadioGroupChecked(radioOne, radioThree, radioTwo, _histogram.HistoParameters.BinType)
 			RadioButtonTwo = radioTwo
 			RadioButtonThree = radioThree
 			RadioButtonOne = radioOne
 
 			spn = GetSpinBoxFour()
-			SetClampedSpinBoxValue(spn, _histogram.HP.BinCountIn)
+			SetClampedSpinBoxValue(spn, _histogram.HistoParameters.BinCountIn)
 			SpinBoxFour = spn
 			spn = GetSpinBoxThree()
-			SetClampedSpinBoxValue(spn, _histogram.HP.MaxUniques)
+			SetClampedSpinBoxValue(spn, _histogram.HistoParameters.MaxUniques)
 			SpinBoxThree = spn
 
 			splitBtn = SplitButton2
-			InitFillSplitButton(splitBtn, _histogram.HP.Histo.FillG.Group(0).Fill)
+			InitFillSplitButton(splitBtn, _histogram.HistoParameters.Histo.FillG.Group(0).Fill)
 			SplitButton2 = splitBtn
 			splitBtn = GetSplitButton14()
-			InitLineGroupsSplitButton(splitBtn, _histogram.HP.Histo.Border.Line)
+			InitLineGroupsSplitButton(splitBtn, _histogram.HistoParameters.Histo.Border.Line)
 			SplitButton1 = splitBtn
 
 			txt = GetTextBoxThree()
-			SetTextBoxValue(0, txt, _histogram.HP.BinIntMinStr)
+			SetTextBoxValue(0, txt, _histogram.HistoParameters.BinIntMinStr)
 			TextBoxThree = txt
 			txt = GetTextBoxOne()
-			SetTextBoxValue(0, txt, _histogram.HP.BinNumMinStr)
+			SetTextBoxValue(0, txt, _histogram.HistoParameters.BinNumMinStr)
 			TextBoxOne = txt
 			txt = GetTextBoxTwo()
-			SetTextBoxValue(0, txt, _histogram.HP.BinNumMaxStr)
+			SetTextBoxValue(0, txt, _histogram.HistoParameters.BinNumMaxStr)
 			TextBoxTwo = txt
 
 			If Not _boolSetting3 Then
@@ -100,16 +100,16 @@ Namespace ZENDEZO
 
 			chk = CheckBox1
 			pnl = Panel23
-			SyncCheckBoxPanel(chk, pnl, _histogram.HP.Histo.ActiveFill)
+			SyncCheckBoxPanel(chk, pnl, _histogram.HistoParameters.Histo.ActiveFill)
 			Panel22 = pnl
 			CheckBox1 = chk
 			chk = CheckBox23
 			pnl = Panel16
-			SyncCheckBoxPanel(chk, pnl, _histogram.HP.Histo.ActiveLine)
+			SyncCheckBoxPanel(chk, pnl, _histogram.HistoParameters.Histo.ActiveLine)
 			Panel1 = pnl
 			CheckBox22 = chk
 			chk = CheckBoxOne
-			SyncCheckBoxState(chk, _histogram.HP.InteriorLines)
+			SyncCheckBoxState(chk, _histogram.HistoParameters.InteriorLines)
 			CheckBoxOne = chk
 
 			' Titles
@@ -338,15 +338,15 @@ Namespace ZENDEZO
 
 			binUnitTypeList = StringTable.ReadString(117289)
 			cbo = GetComboBoxOne()
-			SetComboBoxIndexValue(cbo, binUnitTypeList, _histogram.HP.BinUnitType)
+			SetComboBoxIndexValue(cbo, binUnitTypeList, _histogram.HistoParameters.BinUnitType)
 			ComboBoxOne = cbo
 			histoScaleList = StringTable.ReadString(207172)
 			cbo = GetComboBox32()
-			SetComboBoxIndexValue(cbo, histoScaleList, _histogram.HP.HistoScale)
+			SetComboBoxIndexValue(cbo, histoScaleList, _histogram.HistoParameters.HistoScale)
 			ComboBox322 = cbo
 			binUnitList = StringTable.ReadString(117157)
 			cbo = GetComboBoxTwo()
-			SetComboBoxTextFromValue(cbo, binUnitList, _histogram.HP.BinUnitIn)
+			SetComboBoxTextFromValue(cbo, binUnitList, _histogram.HistoParameters.BinUnitIn)
 			ComboBoxTwo = cbo
 
 			' References
@@ -698,51 +698,51 @@ Namespace ZENDEZO
 
 			chk = CheckBox45
 			pnl = Panel46
-			SyncCheckBoxPanel(chk, pnl, _histogram.PD.ShowBackgroundFrame)
+			SyncCheckBoxPanel(chk, pnl, _histogram.PlotDataSet.ShowBackgroundFrame)
 			Panel46 = pnl
 			CheckBox45 = chk
 			chk = CheckBox442
 			pnl = Panel40
-			SyncCheckBoxPanel(chk, pnl, _histogram.PD.ShowBackgroundFill)
+			SyncCheckBoxPanel(chk, pnl, _histogram.PlotDataSet.ShowBackgroundFill)
 			Panel40 = pnl
 			CheckBox44 = chk
 			chk = CheckBox37
 			pnl = Panel332
-			SyncCheckBoxPanel(chk, pnl, _histogram.PD.ShowInteriorFill)
+			SyncCheckBoxPanel(chk, pnl, _histogram.PlotDataSet.ShowInteriorFill)
 			Panel33 = pnl
 			CheckBox37 = chk
 			splitBtn = GetSplitButton47()
-			InitLineGroupsSplitButton(splitBtn, _histogram.PD.BackgroundFrame)
+			InitLineGroupsSplitButton(splitBtn, _histogram.PlotDataSet.BackgroundFrame)
 			SplitButton47 = splitBtn
 			splitBtn = SplitButton43
-			InitFillSplitButton(splitBtn, _histogram.PD.BackgroundFill)
+			InitFillSplitButton(splitBtn, _histogram.PlotDataSet.BackgroundFill)
 			SplitButton43 = splitBtn
 			splitBtn = SplitButton35
-			InitFillSplitButton(splitBtn, _histogram.PD.InteriorFill)
+			InitFillSplitButton(splitBtn, _histogram.PlotDataSet.InteriorFill)
 			SplitButton35 = splitBtn
 			spn = GetSpinBox41()
-			SetClampedSpinBoxValue(spn, _histogram.PD.BackgroundTransparency)
+			SetClampedSpinBoxValue(spn, _histogram.PlotDataSet.BackgroundTransparency)
 			SpinBox41 = spn
 			spn = GetSpinBox36()
-			SetClampedSpinBoxValue(spn, _histogram.PD.InteriorTransparency)
+			SetClampedSpinBoxValue(spn, _histogram.PlotDataSet.InteriorTransparency)
 			SpinBox36 = spn
 			spn = GetSpinBox06()
-			SetClampedSpinBoxValue(spn, _histogram.PD.Margin(2))
+			SetClampedSpinBoxValue(spn, _histogram.PlotDataSet.Margin(2))
 			SpinBox06 = spn
 			spn = GetSpinBox052()
-			SetClampedSpinBoxValue(spn, _histogram.PD.Margin(3))
+			SetClampedSpinBoxValue(spn, _histogram.PlotDataSet.Margin(3))
 			SpinBox05 = spn
 			spn = GetSpinBox04()
-			SetClampedSpinBoxValue(spn, _histogram.PD.Margin(0))
+			SetClampedSpinBoxValue(spn, _histogram.PlotDataSet.Margin(0))
 			SpinBox04 = spn
 			spn = GetSpinBox03()
-			SetClampedSpinBoxValue(spn, _histogram.PD.Margin(1))
+			SetClampedSpinBoxValue(spn, _histogram.PlotDataSet.Margin(1))
 			SpinBox03 = spn
 			spn = GetSpinBox50()
-			SetClampedSpinBoxValue(spn, _histogram.PD.DataHeight)
+			SetClampedSpinBoxValue(spn, _histogram.PlotDataSet.DataHeight)
 			SpinBox50 = spn
 			spn = GetSpinBox51()
-			SetClampedSpinBoxValue(spn, _histogram.PD.DataWidth)
+			SetClampedSpinBoxValue(spn, _histogram.PlotDataSet.DataWidth)
 			SpinBox51 = spn
 
 			GetPanelControl42().Enabled = False
@@ -802,29 +802,29 @@ Namespace ZENDEZO
 			Panel27 = pnl
 			CheckBox12 = chk
 			chk = CheckBox55
-			SyncCheckBoxState(chk, _histogram.Legend.TLab(1).NewColumn)
+			SyncCheckBoxState(chk, _histogram.Legend.TextLabels(1).NewColumn)
 			CheckBox5 = chk
 			chk = CheckBoxControl60
-			SyncCheckBoxState(chk, _histogram.Legend.VLab(1).NewColumn)
+			SyncCheckBoxState(chk, _histogram.Legend.ValueLabels2(1).NewColumn)
 			CheckBoxControl61 = chk
 			chk = CheckBox42
 			pnl2 = Panel104
-			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.TLab(1).ShowVertSpace)
+			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.TextLabels(1).ShowVertSpace)
 			Panel102 = pnl2
 			CheckBox42 = chk
 			chk = CheckBoxControl58
 			pnl2 = PanelControl54
-			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.VLab(1).ShowVertSpace)
+			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.ValueLabels2(1).ShowVertSpace)
 			PanelControl55 = pnl2
 			CheckBoxControl59 = chk
 			chk = CheckBox33
 			pnl2 = Panel93
-			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.TLab(1).CustomTitle)
+			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.TextLabels(1).CustomTitle)
 			Panel92 = pnl2
 			CheckBox33 = chk
 			chk = CheckBoxControl52
 			pnl2 = PanelControl44
-			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.VLab(1).CustomTitle)
+			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.ValueLabels2(1).CustomTitle)
 			PanelControl45 = pnl2
 			CheckBoxControl53 = chk
 
@@ -890,20 +890,20 @@ Namespace ZENDEZO
 			' Example data
 
 			spn = GetSpinBox46()
-			SetClampedSpinBoxValue(spn, _histogram.Ex.NumGroups)
+			SetClampedSpinBoxValue(spn, _histogram.ExtentLimits.NumGroups)
 			SpinBox46 = spn
 			spn = GetSpinBox45()
-			SetClampedSpinBoxValue(spn, _histogram.Ex.NumPointsPerGroup)
+			SetClampedSpinBoxValue(spn, _histogram.ExtentLimits.NumPointsPerGroup)
 			SpinBox45 = spn
 			exampleRangeList = StringTable.ReadString(60213)
 			cbo = GetComboBox41()
-			SetComboBoxText(cbo, exampleRangeList, CStr(_histogram.Ex.XMin))
+			SetComboBoxText(cbo, exampleRangeList, CStr(_histogram.ExtentLimits.XMin))
 			ComboBox41 = cbo
 			cbo = GetComboBox40()
-			SetComboBoxText(cbo, exampleRangeList, CStr(_histogram.Ex.XMax))
+			SetComboBoxText(cbo, exampleRangeList, CStr(_histogram.ExtentLimits.XMax))
 			ComboBox40 = cbo
 			chk = CheckBox322
-			SyncCheckBoxState(chk, _histogram.Ex.XIntsOnly)
+			SyncCheckBoxState(chk, _histogram.ExtentLimits.XIntsOnly)
 			CheckBox32 = chk
 
 			btn = Button30
@@ -955,10 +955,10 @@ Namespace ZENDEZO
 			SetComboBoxIndexValue(cbo, symbolSizeList, _histogram.Legend.GLabUseActualSymSize)
 			ComboBox23 = cbo
 			cbo = GetComboBox53()
-			SetComboBoxIndexValue(cbo, labelOrderList, _histogram.Legend.TLab(1).LabelOrder)
+			SetComboBoxIndexValue(cbo, labelOrderList, _histogram.Legend.TextLabels(1).LabelOrder)
 			ComboBox53 = cbo
 			txt = GetTextBox1()
-			SetTextBoxValue(1, txt, _histogram.Legend.TLab(1).CombiningText)
+			SetTextBoxValue(1, txt, _histogram.Legend.TextLabels(1).CombiningText)
 			TextBox1 = txt
 			cbo = GetComboBox21()
 			SetComboBoxIndexValue(cbo, numColumnsList, _histogram.Legend.NumColumns)
@@ -979,7 +979,7 @@ Namespace ZENDEZO
 			SetComboBoxIndexValue(cbo, groupColorList, _histogram.Legend.GLabColorSource)
 			ComboBox3 = cbo
 			cbo = GetComboBox42()
-			SetComboBoxIndexValue(cbo, showSymbolsList, _histogram.Legend.TLab(1).ShowSymbols)
+			SetComboBoxIndexValue(cbo, showSymbolsList, _histogram.Legend.TextLabels(1).ShowSymbols)
 			ComboBox42 = cbo
 			cbo = GetComboBoxNC1()
 			SetComboBoxIndexValue(cbo, colorSourceList, _histogram.Legend.VLabColorSource)
@@ -1004,93 +1004,93 @@ Namespace ZENDEZO
 			End If
 
 			spn = GetSpinBox2()
-			SetClampedSpinBoxValue(spn, _histogram.Legend.TLab(1).VerticalSpace)
+			SetClampedSpinBoxValue(spn, _histogram.Legend.TextLabels(1).VerticalSpace)
 			SpinBox23 = spn
 			spn = GetSpinBoxControl56()
-			SetClampedSpinBoxValue(spn, _histogram.Legend.VLab(1).VerticalSpace)
+			SetClampedSpinBoxValue(spn, _histogram.Legend.ValueLabels2(1).VerticalSpace)
 			SpinBoxControl57 = spn
 			spn = GetSpinBoxControl08()
-			SetClampedSpinBoxValue(spn, _histogram.Legend.TLab(0).Width)
+			SetClampedSpinBoxValue(spn, _histogram.Legend.TextLabels(0).Width)
 			SpinBoxControl09 = spn
 			spn = GetSpinBox43()
-			SetClampedSpinBoxValue(spn, _histogram.Legend.TLab(1).Width)
+			SetClampedSpinBoxValue(spn, _histogram.Legend.TextLabels(1).Width)
 			SpinBox4 = spn
 			spn = GetSpinBoxControl12()
-			SetClampedSpinBoxValue(spn, _histogram.Legend.TLab(0).Length)
+			SetClampedSpinBoxValue(spn, _histogram.Legend.TextLabels(0).Length)
 			SpinBoxControl13 = spn
 			spn = GetSpinBox32()
-			SetClampedSpinBoxValue(spn, _histogram.Legend.TLab(1).Length)
+			SetClampedSpinBoxValue(spn, _histogram.Legend.TextLabels(1).Length)
 			SpinBox32 = spn
 			spn = GetSpinBoxControl96()
-			SetClampedSpinBoxValue(spn, _histogram.Legend.VLab(0).Width)
+			SetClampedSpinBoxValue(spn, _histogram.Legend.ValueLabels2(0).Width)
 			SpinBoxControl97 = spn
 			spn = GetSpinBoxControl100()
-			SetClampedSpinBoxValue(spn, _histogram.Legend.VLab(0).Length)
+			SetClampedSpinBoxValue(spn, _histogram.Legend.ValueLabels2(0).Length)
 			SpinBoxControl101 = spn
 			spn = GetSpinBoxControl70()
-			SetClampedSpinBoxValue(spn, _histogram.Legend.VLab(1).Width)
+			SetClampedSpinBoxValue(spn, _histogram.Legend.ValueLabels2(1).Width)
 			SpinBoxControl71 = spn
 			spn = GetSpinBoxControl66()
-			SetClampedSpinBoxValue(spn, _histogram.Legend.VLab(1).Length)
+			SetClampedSpinBoxValue(spn, _histogram.Legend.ValueLabels2(1).Length)
 			SpinBoxControl67 = spn
 
 			txt = GetTextBox2()
-			SetTextBoxValue(1, txt, _histogram.Legend.TLab(1).Title.Text)
+			SetTextBoxValue(1, txt, _histogram.Legend.TextLabels(1).Title.Text)
 			TextBox2 = txt
 			txt = GetTextBoxControl50()
-			SetTextBoxValue(1, txt, _histogram.Legend.VLab(1).Title.Text)
+			SetTextBoxValue(1, txt, _histogram.Legend.ValueLabels2(1).Title.Text)
 			TextBoxControl51 = txt
 			textList = StringTable.ReadString(207021)
 			cbo = GetComboBox6()
-			SetComboBoxText(cbo, textList, _histogram.Legend.TLab(1).TxT.Text)
+			SetComboBoxText(cbo, textList, _histogram.Legend.TextLabels(1).TxT.Text)
 			ComboBox6 = cbo
 			txt = GetTextBoxControl62()
-			SetTextBoxValue(1, txt, _histogram.Legend.VLab(1).TxT.Text)
+			SetTextBoxValue(1, txt, _histogram.Legend.ValueLabels2(1).TxT.Text)
 			TextBoxControl63 = txt
 
 			chk = CheckBox2
 			pnl2 = Panel7
-			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.TLab(1).ShowByGroups)
+			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.TextLabels(1).ShowByGroups)
 			Panel7 = pnl2
 			CheckBox2 = chk
 			chk = CheckBox93
 			pnl2 = Panel144
-			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.TLab(1).CustomFont)
+			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.TextLabels(1).CustomFont)
 			Panel144 = pnl2
 			CheckBoxControl01 = chk
 			chk = CheckBox83
 			pnl2 = Panel13
-			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.TLab(1).CustomLayout)
+			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.TextLabels(1).CustomLayout)
 			Panel13 = pnl2
 			CheckBox82 = chk
 			chk = CheckBox73
 			pnl2 = Panel122
-			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.TLab(1).CustomWidth)
+			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.TextLabels(1).CustomWidth)
 			Panel123 = pnl2
 			CheckBox73 = chk
 			chk = CheckBox63
 			pnl2 = Panel113
-			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.TLab(1).CustomLength)
+			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.TextLabels(1).CustomLength)
 			Panel113 = pnl2
 			CheckBox6 = chk
 			chk = CheckBoxControl88
 			pnl2 = PanelControl76
-			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.VLab(1).CustomFont)
+			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.ValueLabels2(1).CustomFont)
 			PanelControl77 = pnl2
 			CheckBoxControl89 = chk
 			chk = CheckBoxControl86
 			pnl2 = PanelControl72
-			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.VLab(1).CustomLayout)
+			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.ValueLabels2(1).CustomLayout)
 			PanelControl73 = pnl2
 			CheckBoxControl87 = chk
 			chk = CheckBoxControl84
 			pnl2 = PanelControl68
-			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.VLab(1).CustomWidth)
+			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.ValueLabels2(1).CustomWidth)
 			PanelControl69 = pnl2
 			CheckBoxControl85 = chk
 			chk = CheckBoxControl82
 			pnl2 = PanelControl64
-			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.VLab(1).CustomLength)
+			SyncCheckBoxPanel(chk, pnl2, _histogram.Legend.ValueLabels2(1).CustomLength)
 			PanelControl65 = pnl2
 			CheckBoxControl83 = chk
 

@@ -44,9 +44,9 @@ Partial Public NotInheritable Class HistogramFrm
         End If
 
         'Check to see if meta file exists
-        If PathHelper.IsEmptyName(ScatterPlot.SPL.MetaFileName) <> 0 Then
+        If PathHelper.IsEmptyName(ScatterPlot.ScatterParms.MetaFileName) <> 0 Then
             If _intSetting26 = 0 Then
-                PathHelper.DeleteDataFile(ScatterPlot.SPL.MetaFileName)
+                PathHelper.DeleteDataFile(ScatterPlot.ScatterParms.MetaFileName)
             End If
         End If
     End Sub
@@ -60,7 +60,7 @@ Partial Public NotInheritable Class HistogramFrm
         'Turn off Test License
         ButtonNC1.Visible = GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test
 
-        ScatterPlot.SPL.Formtype = _formTypeCode
+        ScatterPlot.ScatterParms.Formtype = _formTypeCode
 
         'Remove Data Tab
         TabControlNc26.TabPages(2).Dispose()
@@ -89,7 +89,7 @@ Partial Public NotInheritable Class HistogramFrm
         ChartHelpers.ApplyPictureDisplayMode(GlobalSettings.ShowLegend, ChartPictureBox, 0)
         CurveFitting.AddVideoMenuItems(PanelFive, ButtonOrange, MenuItemSeven)
 
-        Select Case ScatterPlot.SPL.GraphicsInitType
+        Select Case ScatterPlot.ScatterParms.GraphicsInitType
             Case 1
                 CurveFitting.UniqueNameCounter += 1
                 With Check_CancelInteractive
@@ -97,11 +97,11 @@ Partial Public NotInheritable Class HistogramFrm
                     .Checked = GlobalSettings.IsPrinting
                     .Text = GlobalSettings.LocalizedTextTwo
                 End With
-                ScatterPlot.SPL.MetaFileName = CurveFitting.GenerateUniqueName(StringTable.ReadString(47322))
+                ScatterPlot.ScatterParms.MetaFileName = CurveFitting.GenerateUniqueName(StringTable.ReadString(47322))
                 ' When InString equals this marker text, defaults are applied and written back
                 ' into it, so LoadFromText never receives the marker itself.
                 If ScatterPlot.InString = StringTable.ReadString(47331) Then
-                    _histogram.ApplyDefaults(PlotMode, ScatterPlot.SPL.PlotSubType)
+                    _histogram.ApplyDefaults(PlotMode, ScatterPlot.ScatterParms.PlotSubType)
                     ScatterPlot.InString = _histogram.ToHistogramText()
                 End If
                 _histogram.LoadFromText(ScatterPlot.InString)
@@ -115,9 +115,9 @@ Partial Public NotInheritable Class HistogramFrm
                     .Checked = False
                     .Text = GlobalSettings.LocalizedTextOne
                 End With
-                ScatterPlot.SPL.MetaFileName = CurveFitting.GenerateUniqueName(StringTable.ReadString(47352))
+                ScatterPlot.ScatterParms.MetaFileName = CurveFitting.GenerateUniqueName(StringTable.ReadString(47352))
                 If ScatterPlot.InString = StringTable.ReadString(47331) Then
-                    _histogram.ApplyDefaults(PlotMode, ScatterPlot.SPL.PlotSubType)
+                    _histogram.ApplyDefaults(PlotMode, ScatterPlot.ScatterParms.PlotSubType)
                     ScatterPlot.InString = _histogram.ToHistogramText()
                 End If
                 OrangeButton3.Visible = False
@@ -126,17 +126,17 @@ Partial Public NotInheritable Class HistogramFrm
 
             ' This case never reads InString; the histogram starts from defaults only.
             Case 0
-                _histogram.ApplyDefaults(PlotMode, ScatterPlot.SPL.PlotSubType)
+                _histogram.ApplyDefaults(PlotMode, ScatterPlot.ScatterParms.PlotSubType)
                 HistogramAxis.FillScatterData(_histogram.ExtentLimits, ScatterPlot)
                 OrangeButton3.Visible = True
                 PrimaryButton.Text = StringTable.ReadString(44165)
         End Select
 
-        AxisHelper.ApplyAxisLabels(_histogram.Axis, ScatterPlot.SPL.Labels)
+        AxisHelper.ApplyAxisLabels(_histogram.Axis, ScatterPlot.ScatterParms.Labels)
         ' This follows OrangeButton3 as set above; for a GraphicsInitType other than 0, 1 or 2,
         ' OrangeButton3 keeps its earlier visibility.
         HeadingLine8.Visible = OrangeButton3.Visible
-        HistogramAxis.AssignNonEmptyText(_histogram.PlotSubType, ScatterPlot.SPL.XGridValues, _histogram.GridLine1(0).Txt)
+        HistogramAxis.AssignNonEmptyText(_histogram.PlotSubType, ScatterPlot.ScatterParms.XGridValues, _histogram.GridLine1(0).Txt)
 
         LocalizeControls()
         InitializeControls()
@@ -200,7 +200,7 @@ Partial Public NotInheritable Class HistogramFrm
 
     Private Sub HandleHelpRequested(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Shown
         Dim i As Boolean = _orangeButton.Focus()
-        My.Forms.InformationFrm.GetHelp(ScatterPlot.SPL.GraphicsInitType, Me)
+        My.Forms.InformationFrm.GetHelp(ScatterPlot.ScatterParms.GraphicsInitType, Me)
     End Sub
 
     Private Sub HandleSplitterMoved(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.SplitterEventArgs)

@@ -43,20 +43,20 @@ Partial Public NotInheritable Class HistogramFrm
             Case CheckBoxHist_Cumulative.Name
                 ' SetFlagFromCheckBox stores only the flag. It is used where no dependent panel
                 ' needs enabling, unlike ToggleControlAndFlag.
-                PlotRenderer3.SetFlagFromCheckBox(CheckBoxHist_Cumulative, _histogram.HP.CumulativeScale)
+                PlotRenderer3.SetFlagFromCheckBox(CheckBoxHist_Cumulative, _histogram.HistoParameters.CumulativeScale)
 
             Case CheckBoxHist_ActiveFill.Name
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxHist_ActiveFill, PanelHist_ActiveFill, _histogram.HP.Histo.ActiveFill)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxHist_ActiveFill, PanelHist_ActiveFill, _histogram.HistoParameters.Histo.ActiveFill)
                 ' The line list is refreshed after each line or fill toggle, so it matches the
                 ' series that are currently active.
                 RefreshLineList()
 
             Case CheckBoxHist_ActiveLine.Name
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxHist_ActiveLine, PanelHist_ActiveLine, _histogram.HP.Histo.ActiveLine)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxHist_ActiveLine, PanelHist_ActiveLine, _histogram.HistoParameters.Histo.ActiveLine)
                 RefreshLineList()
 
             Case CheckBoxHor_InteriorLines.Name
-                PlotRenderer3.SetFlagFromCheckBox(CheckBoxHor_InteriorLines, _histogram.HP.InteriorLines)
+                PlotRenderer3.SetFlagFromCheckBox(CheckBoxHor_InteriorLines, _histogram.HistoParameters.InteriorLines)
 
             Case CheckBoxVert_ActiveLine.Name
                 PlotRenderer3.ToggleControlAndFlag(CheckBoxVert_ActiveLine, PanelVert_ActiveLine, _histogram.DTraceLine.ActiveLine)
@@ -87,13 +87,13 @@ Partial Public NotInheritable Class HistogramFrm
                 RefreshLineList()
 
             Case CheckBoxPnt_ShowBackgroundFrame.Name
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxPnt_ShowBackgroundFrame, PanelPnt_ShowBackgroundFrame, _histogram.PD.ShowBackgroundFrame)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxPnt_ShowBackgroundFrame, PanelPnt_ShowBackgroundFrame, _histogram.PlotDataSet.ShowBackgroundFrame)
 
             Case CheckBoxPnt_ShowBackgroundFill.Name
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxPnt_ShowBackgroundFill, PanelPnt_ShowBackgroundFill, _histogram.PD.ShowBackgroundFill)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxPnt_ShowBackgroundFill, PanelPnt_ShowBackgroundFill, _histogram.PlotDataSet.ShowBackgroundFill)
 
             Case CheckBoxPnt_ShowInteriorFill.Name
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxPnt_ShowInteriorFill, PanelPnt_ShowInteriorFill, _histogram.PD.ShowInteriorFill)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxPnt_ShowInteriorFill, PanelPnt_ShowInteriorFill, _histogram.PlotDataSet.ShowInteriorFill)
 
             ' In the label, axis, reference and tick cases below, horizontal checkboxes address
             ' Axis(0) and Axis(2), and vertical ones Axis(1) and Axis(3).
@@ -239,29 +239,29 @@ Partial Public NotInheritable Class HistogramFrm
                 ' and an empty selection (SelectedIndex -1) reads entry 0. The flag is stored only
                 ' for the legend label currently picked in the combo.
                 TNewColumnIndex = _tLabIndexes(ComboBoxHor_VarsIndex.SelectedIndex + 1)
-                PlotRenderer3.SetFlagFromCheckBox(CheckBoxHor_NewRows, _histogram.Legend.TLab(TNewColumnIndex).NewColumn)
+                PlotRenderer3.SetFlagFromCheckBox(CheckBoxHor_NewRows, _histogram.Legend.TextLabels(TNewColumnIndex).NewColumn)
 
             Case CheckBoxVert_NewRows.Name
                 ' The vertical lists use the same one-based offset, through _vLabIndexes and
                 ' ComboBoxVert_VarsIndex.
                 VNewColumnIndex = _vLabIndexes(ComboBoxVert_VarsIndex.SelectedIndex + 1)
-                PlotRenderer3.SetFlagFromCheckBox(CheckBoxVert_NewRows, _histogram.Legend.VLab(VNewColumnIndex).NewColumn)
+                PlotRenderer3.SetFlagFromCheckBox(CheckBoxVert_NewRows, _histogram.Legend.ValueLabels2(VNewColumnIndex).NewColumn)
 
             Case CheckBoxHor_ShowVertSpace.Name
                 TVertSpaceIndex = _tLabIndexes(ComboBoxHor_VarsIndex.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxHor_ShowVertSpace, PanelHor_ShowVertSpace, _histogram.Legend.TLab(TVertSpaceIndex).ShowVertSpace)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxHor_ShowVertSpace, PanelHor_ShowVertSpace, _histogram.Legend.TextLabels(TVertSpaceIndex).ShowVertSpace)
 
             Case CheckBoxVert_ShowVertSpace.Name
                 VVertSpaceIndex = _vLabIndexes(ComboBoxVert_VarsIndex.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxVert_ShowVertSpace, PanelVert_ShowVertSpace, _histogram.Legend.VLab(VVertSpaceIndex).ShowVertSpace)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxVert_ShowVertSpace, PanelVert_ShowVertSpace, _histogram.Legend.ValueLabels2(VVertSpaceIndex).ShowVertSpace)
 
             Case CheckBoxHor_CustomTitle.Name
                 TCustomTitleIndex = _tLabIndexes(ComboBoxHor_VarsIndex.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxHor_CustomTitle, PanelHor_CustomTitle, _histogram.Legend.TLab(TCustomTitleIndex).CustomTitle)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxHor_CustomTitle, PanelHor_CustomTitle, _histogram.Legend.TextLabels(TCustomTitleIndex).CustomTitle)
 
             Case CheckBoxVert_CustomTitle.Name
                 VCustomTitleIndex = _vLabIndexes(ComboBoxVert_VarsIndex.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxVert_CustomTitle, PanelVert_CustomTitle, _histogram.Legend.VLab(VCustomTitleIndex).CustomTitle)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxVert_CustomTitle, PanelVert_CustomTitle, _histogram.Legend.ValueLabels2(VCustomTitleIndex).CustomTitle)
 
             Case CheckBoxHor_ShowGroups.Name
                 ' ShowGroups drives two panels at once, the group panel and its label-distance
@@ -270,39 +270,39 @@ Partial Public NotInheritable Class HistogramFrm
 
             Case CheckBoxHor_CustomFont.Name
                 TCustomFontIndex = _tLabIndexes(ComboBoxHor_VarsIndex.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxHor_CustomFont, PanelHor_CustomFont, _histogram.Legend.TLab(TCustomFontIndex).CustomFont)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxHor_CustomFont, PanelHor_CustomFont, _histogram.Legend.TextLabels(TCustomFontIndex).CustomFont)
 
             Case CheckBoxHor_ShowByGroups.Name
                 TByGroupsIndex = _tLabIndexes(ComboBoxHor_VarsIndex.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxHor_ShowByGroups, PanelHor_ShowByGroups, _histogram.Legend.TLab(TByGroupsIndex).ShowByGroups)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxHor_ShowByGroups, PanelHor_ShowByGroups, _histogram.Legend.TextLabels(TByGroupsIndex).ShowByGroups)
 
             Case CheckBoxHor_CustomLayout.Name
                 TCustomLayoutIndex = _tLabIndexes(ComboBoxHor_VarsIndex.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxHor_CustomLayout, PanelHor_CustomLayout, _histogram.Legend.TLab(TCustomLayoutIndex).CustomLayout)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxHor_CustomLayout, PanelHor_CustomLayout, _histogram.Legend.TextLabels(TCustomLayoutIndex).CustomLayout)
 
             Case CheckBoxHor_CustomWidth.Name
                 TCustomWidthIndex = _tLabIndexes(ComboBoxHor_VarsIndex.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxHor_CustomWidth, PanelHor_CustomWidth, _histogram.Legend.TLab(TCustomWidthIndex).CustomWidth)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxHor_CustomWidth, PanelHor_CustomWidth, _histogram.Legend.TextLabels(TCustomWidthIndex).CustomWidth)
 
             Case CheckBoxHor_CustomLength.Name
                 TCustomLengthIndex = _tLabIndexes(ComboBoxHor_VarsIndex.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxHor_CustomLength, PanelHor_CustomLength, _histogram.Legend.TLab(TCustomLengthIndex).CustomLength)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxHor_CustomLength, PanelHor_CustomLength, _histogram.Legend.TextLabels(TCustomLengthIndex).CustomLength)
 
             Case CheckBoxVert_CustomFont.Name
                 VCustomFontIndex = _vLabIndexes(ComboBoxVert_VarsIndex.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxVert_CustomFont, PanelVert_CustomFont, _histogram.Legend.VLab(VCustomFontIndex).CustomFont)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxVert_CustomFont, PanelVert_CustomFont, _histogram.Legend.ValueLabels2(VCustomFontIndex).CustomFont)
 
             Case CheckBoxVert_CustomLayout.Name
                 VCustomLayoutIndex = _vLabIndexes(ComboBoxVert_VarsIndex.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxVert_CustomLayout, PanelVert_CustomLayout, _histogram.Legend.VLab(VCustomLayoutIndex).CustomLayout)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxVert_CustomLayout, PanelVert_CustomLayout, _histogram.Legend.ValueLabels2(VCustomLayoutIndex).CustomLayout)
 
             Case CheckBoxVert_CustomWidth.Name
                 VCustomWidthIndex = _vLabIndexes(ComboBoxVert_VarsIndex.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxVert_CustomWidth, PanelVert_CustomWidth, _histogram.Legend.VLab(VCustomWidthIndex).CustomWidth)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxVert_CustomWidth, PanelVert_CustomWidth, _histogram.Legend.ValueLabels2(VCustomWidthIndex).CustomWidth)
 
             Case CheckBoxVert_CustomLength.Name
                 VCustomLengthIndex = _vLabIndexes(ComboBoxVert_VarsIndex.SelectedIndex + 1)
-                PlotRenderer3.ToggleControlAndFlag(CheckBoxVert_CustomLength, PanelVert_CustomLength, _histogram.Legend.VLab(VCustomLengthIndex).CustomLength)
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxVert_CustomLength, PanelVert_CustomLength, _histogram.Legend.ValueLabels2(VCustomLengthIndex).CustomLength)
 
             Case CheckBoxHor_Title.Name
                 ' Horizontal titles are stored in Title1 and vertical ones in Title2. The indices
@@ -335,7 +335,7 @@ Partial Public NotInheritable Class HistogramFrm
                 ' _exGroupsChanged is set to 1 whichever way the box was ticked; nothing in this
                 ' handler sets it back.
                 _exGroupsChanged = 1
-                PlotRenderer3.SetFlagFromCheckBox(CheckBoxExtBound1, _histogram.Ex.XIntsOnly)
+                PlotRenderer3.SetFlagFromCheckBox(CheckBoxExtBound1, _histogram.ExtentLimits.XIntsOnly)
 
         End Select
 

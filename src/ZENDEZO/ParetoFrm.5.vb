@@ -43,9 +43,9 @@ Partial Public NotInheritable Class ParetoFrm
             Case ShowGridCheckBox.Name : CB = ShowGridCheckBox : P = CancelButton : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.BarS.ShowBorder) : SetCancelButton(CType(P, ButtonNC)) : SetShowGridCheckBox(CType(CB, CheckBoxNC))
             Case DetailCheckBox.Name : CB = DetailCheckBox : P = GetSplitButton23() : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.BarS.ShowLine) : SetSplitButton23(CType(P, SplitButton)) : SetDetailCheckBox(CType(CB, CheckBoxNC))
 
-            Case ShowCheck.Name : CB = ShowCheck : P = GetExportSplit() : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.PD.ShowBackgroundFrame) : SetExportSplit(CType(P, SplitButton)) : SetShowCheck(CType(CB, CheckBoxNC))
-            Case DetailCheck.Name : CB = DetailCheck : P = FooterPanel3 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.PD.ShowBackgroundFill) : SetFooterPanel2(CType(P, PanelNC)) : SetDetailCheck(CType(CB, CheckBoxNC))
-            Case CompareCheck.Name : CB = CompareCheck : P = FilterPanel : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.PD.ShowInteriorFill) : SetFilterPanel(CType(P, PanelNC)) : SetCompareCheck(CType(CB, CheckBoxNC))
+            Case ShowCheck.Name : CB = ShowCheck : P = GetExportSplit() : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.PlotData.ShowBackgroundFrame) : SetExportSplit(CType(P, SplitButton)) : SetShowCheck(CType(CB, CheckBoxNC))
+            Case DetailCheck.Name : CB = DetailCheck : P = FooterPanel3 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.PlotData.ShowBackgroundFill) : SetFooterPanel2(CType(P, PanelNC)) : SetDetailCheck(CType(CB, CheckBoxNC))
+            Case CompareCheck.Name : CB = CompareCheck : P = FilterPanel : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.PlotData.ShowInteriorFill) : SetFilterPanel(CType(P, PanelNC)) : SetCompareCheck(CType(CB, CheckBoxNC))
 
             ' Axis indices 0 to 3 are used the same way for label, line, reference and major tick
             ' options.
@@ -105,24 +105,24 @@ Partial Public NotInheritable Class ParetoFrm
             ' third group selected, SelectedIndex 2 reads GroupOrder(3). The index is resolved on
             ' every event, so the flag lands on whichever group is selected now. If the list
             ' reports -1 for no selection, the lookup reads entry 0.
-            Case ParetoCheckBox01.Name : g = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1) : CB = ParetoCheckBox01 : PlotRenderer3.SetFlagFromCheckBox(CB, _barChart.Legend.GLab(g).NewColumn) : ParetoCheckBox01 = CType(CB, CheckBoxNC)
+            Case ParetoCheckBox01.Name : g = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1) : CB = ParetoCheckBox01 : PlotRenderer3.SetFlagFromCheckBox(CB, _barChart.Legend.GroupLabels(g).NewColumn) : ParetoCheckBox01 = CType(CB, CheckBoxNC)
             ' Value labels are mapped through _intArray4 and series labels through _intArray3,
             ' with the same +1 offset as the group lookup. The three lists each keep their own
             ' mapping and must not be mixed.
-            Case GetCheckBox5().Name : i = _intArray4(ParetoCheckedList02.SelectedIndex + 1) : CB = GetCheckBox5() : PlotRenderer3.SetFlagFromCheckBox(CB, _barChart.Legend.VLab(i).NewColumn) : SetCheckBox5(CType(CB, CheckBoxNC))
-            Case GetCheckBox6().Name : j = _intArray3(ParetoCheckedList01.SelectedIndex + 1) : CB = GetCheckBox6() : PlotRenderer3.SetFlagFromCheckBox(CB, _barChart.Legend.SLab(j).NewColumn) : SetCheckBox6(CType(CB, CheckBoxNC))
+            Case GetCheckBox5().Name : i = _intArray4(ParetoCheckedList02.SelectedIndex + 1) : CB = GetCheckBox5() : PlotRenderer3.SetFlagFromCheckBox(CB, _barChart.Legend.ValueLabels2(i).NewColumn) : SetCheckBox5(CType(CB, CheckBoxNC))
+            Case GetCheckBox6().Name : j = _intArray3(ParetoCheckedList01.SelectedIndex + 1) : CB = GetCheckBox6() : PlotRenderer3.SetFlagFromCheckBox(CB, _barChart.Legend.SymbolLabels(j).NewColumn) : SetCheckBox6(CType(CB, CheckBoxNC))
 
             ' Vertical spacing boxes enable a spin box for the selected group, value or series
             ' label. The index is resolved from its list at event time.
-            Case ParetoCheckBox04.Name : m = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1) : CB = ParetoCheckBox04 : P = ParetoSpinBox03 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.GLab(m).ShowVertSpace) : ParetoSpinBox03 = CType(P, SpinBoxNC) : ParetoCheckBox04 = CType(CB, CheckBoxNC)
-            Case ParetoCheckBox05.Name : n = _intArray4(ParetoCheckedList02.SelectedIndex + 1) : CB = ParetoCheckBox05 : P = ParetoSpinBox04 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.VLab(n).ShowVertSpace) : ParetoSpinBox04 = CType(P, SpinBoxNC) : ParetoCheckBox05 = CType(CB, CheckBoxNC)
-            Case ParetoCheckBox06.Name : o = _intArray3(ParetoCheckedList01.SelectedIndex + 1) : CB = ParetoCheckBox06 : P = ParetoSpinBox05 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.SLab(o).ShowVertSpace) : ParetoSpinBox05 = CType(P, SpinBoxNC) : ParetoCheckBox06 = CType(CB, CheckBoxNC)
+            Case ParetoCheckBox04.Name : m = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1) : CB = ParetoCheckBox04 : P = ParetoSpinBox03 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.GroupLabels(m).ShowVertSpace) : ParetoSpinBox03 = CType(P, SpinBoxNC) : ParetoCheckBox04 = CType(CB, CheckBoxNC)
+            Case ParetoCheckBox05.Name : n = _intArray4(ParetoCheckedList02.SelectedIndex + 1) : CB = ParetoCheckBox05 : P = ParetoSpinBox04 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.ValueLabels2(n).ShowVertSpace) : ParetoSpinBox04 = CType(P, SpinBoxNC) : ParetoCheckBox05 = CType(CB, CheckBoxNC)
+            Case ParetoCheckBox06.Name : o = _intArray3(ParetoCheckedList01.SelectedIndex + 1) : CB = ParetoCheckBox06 : P = ParetoSpinBox05 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.SymbolLabels(o).ShowVertSpace) : ParetoSpinBox05 = CType(P, SpinBoxNC) : ParetoCheckBox06 = CType(CB, CheckBoxNC)
 
             ' The custom title flags apply to the label selected in each list when the box
             ' changes.
-            Case ParetoCheckBox07.Name : r = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1) : CB = ParetoCheckBox07 : P = ParetoPanel04 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.GLab(r).CustomTitle) : ParetoPanel04 = CType(P, PanelNC) : ParetoCheckBox07 = CType(CB, CheckBoxNC)
-            Case ParetoCheckBox08.Name : x = _intArray4(ParetoCheckedList02.SelectedIndex + 1) : CB = ParetoCheckBox08 : P = ParetoPanel05 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.VLab(x).CustomTitle) : ParetoPanel05 = CType(P, PanelNC) : ParetoCheckBox08 = CType(CB, CheckBoxNC)
-            Case ParetoCheckBox09.Name : y = _intArray3(ParetoCheckedList01.SelectedIndex + 1) : CB = ParetoCheckBox09 : P = ParetoPanel06 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.SLab(y).CustomTitle) : ParetoPanel06 = CType(P, PanelNC) : ParetoCheckBox09 = CType(CB, CheckBoxNC)
+            Case ParetoCheckBox07.Name : r = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1) : CB = ParetoCheckBox07 : P = ParetoPanel04 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.GroupLabels(r).CustomTitle) : ParetoPanel04 = CType(P, PanelNC) : ParetoCheckBox07 = CType(CB, CheckBoxNC)
+            Case ParetoCheckBox08.Name : x = _intArray4(ParetoCheckedList02.SelectedIndex + 1) : CB = ParetoCheckBox08 : P = ParetoPanel05 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.ValueLabels2(x).CustomTitle) : ParetoPanel05 = CType(P, PanelNC) : ParetoCheckBox08 = CType(CB, CheckBoxNC)
+            Case ParetoCheckBox09.Name : y = _intArray3(ParetoCheckedList01.SelectedIndex + 1) : CB = ParetoCheckBox09 : P = ParetoPanel06 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.SymbolLabels(y).CustomTitle) : ParetoPanel06 = CType(P, PanelNC) : ParetoCheckBox09 = CType(CB, CheckBoxNC)
 
             ' The group option drives three dependent controls from one flag. The statement
             ' continues on the next line, where all three controls and the box are written back.
@@ -131,23 +131,23 @@ Partial Public NotInheritable Class ParetoFrm
 
             ' The group label options for font, label text, layout and size all resolve the same
             ' selected group before toggling.
-            Case GetCheckBox02().Name : asf = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1) : CB = GetCheckBox02() : P = Button12 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.GLab(asf).CustomFont) : SetButton14(CType(P, ButtonNC)) : SetCheckBox02(CType(CB, CheckBoxNC))
-            Case GetCheckBox01().Name : by = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1) : CB = GetCheckBox01() : P = GetTextBox10() : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.GLab(by).CustomLabel) : SetTextBox10(CType(P, TextBoxNC)) : SetCheckBox012(CType(CB, CheckBoxNC))
-            Case GetCheckBox032().Name : bz = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1) : CB = GetCheckBox032() : P = Button7 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.GLab(bz).CustomLayout) : SetButton72(CType(P, ButtonNC)) : SetCheckBox032(CType(CB, CheckBoxNC))
-            Case GetCheckBox4().Name : ca = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1) : CB = GetCheckBox4() : P = Panel52 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.GLab(ca).CustomSize) : SetPanel5(CType(P, PanelNC)) : SetCheckBox4(CType(CB, CheckBoxNC))
+            Case GetCheckBox02().Name : asf = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1) : CB = GetCheckBox02() : P = Button12 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.GroupLabels(asf).CustomFont) : SetButton14(CType(P, ButtonNC)) : SetCheckBox02(CType(CB, CheckBoxNC))
+            Case GetCheckBox01().Name : by = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1) : CB = GetCheckBox01() : P = GetTextBox10() : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.GroupLabels(by).CustomLabel) : SetTextBox10(CType(P, TextBoxNC)) : SetCheckBox012(CType(CB, CheckBoxNC))
+            Case GetCheckBox032().Name : bz = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1) : CB = GetCheckBox032() : P = Button7 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.GroupLabels(bz).CustomLayout) : SetButton72(CType(P, ButtonNC)) : SetCheckBox032(CType(CB, CheckBoxNC))
+            Case GetCheckBox4().Name : ca = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1) : CB = GetCheckBox4() : P = Panel52 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.GroupLabels(ca).CustomSize) : SetPanel5(CType(P, PanelNC)) : SetCheckBox4(CType(CB, CheckBoxNC))
 
             ' The value label options for font, layout, width and length all resolve the selected
             ' value label through _intArray4.
-            Case GetCheckBox072().Name : cbIndex = _intArray4(ParetoCheckedList02.SelectedIndex + 1) : CB = GetCheckBox072() : P = Button07 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.VLab(cbIndex).CustomFont) : SetButton073(CType(P, ButtonNC)) : SetCheckBox07(CType(CB, CheckBoxNC))
-            Case GetCheckBox06().Name : cc = _intArray4(ParetoCheckedList02.SelectedIndex + 1) : CB = GetCheckBox06() : P = Button063 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.VLab(cc).CustomLayout) : SetButton062(CType(P, ButtonNC)) : SetCheckBox06(CType(CB, CheckBoxNC))
-            Case GetCheckBox052().Name : cd = _intArray4(ParetoCheckedList02.SelectedIndex + 1) : CB = GetCheckBox052() : P = GetSpinBox03() : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.VLab(cd).CustomWidth) : SetSpinBox03(CType(P, SpinBoxNC)) : SetCheckBox052(CType(CB, CheckBoxNC))
-            Case GetCheckBox042().Name : ce = _intArray4(ParetoCheckedList02.SelectedIndex + 1) : CB = GetCheckBox042() : P = GetSpinBox02() : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.VLab(ce).CustomLength) : SetSpinBox02(CType(P, SpinBoxNC)) : SetCheckBox04(CType(CB, CheckBoxNC))
+            Case GetCheckBox072().Name : cbIndex = _intArray4(ParetoCheckedList02.SelectedIndex + 1) : CB = GetCheckBox072() : P = Button07 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.ValueLabels2(cbIndex).CustomFont) : SetButton073(CType(P, ButtonNC)) : SetCheckBox07(CType(CB, CheckBoxNC))
+            Case GetCheckBox06().Name : cc = _intArray4(ParetoCheckedList02.SelectedIndex + 1) : CB = GetCheckBox06() : P = Button063 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.ValueLabels2(cc).CustomLayout) : SetButton062(CType(P, ButtonNC)) : SetCheckBox06(CType(CB, CheckBoxNC))
+            Case GetCheckBox052().Name : cd = _intArray4(ParetoCheckedList02.SelectedIndex + 1) : CB = GetCheckBox052() : P = GetSpinBox03() : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.ValueLabels2(cd).CustomWidth) : SetSpinBox03(CType(P, SpinBoxNC)) : SetCheckBox052(CType(CB, CheckBoxNC))
+            Case GetCheckBox042().Name : ce = _intArray4(ParetoCheckedList02.SelectedIndex + 1) : CB = GetCheckBox042() : P = GetSpinBox02() : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.ValueLabels2(ce).CustomLength) : SetSpinBox02(CType(P, SpinBoxNC)) : SetCheckBox04(CType(CB, CheckBoxNC))
 
             ' The series label options for font, layout and size all resolve the selected series
             ' label through _intArray3.
-            Case GetCheckBox28().Name : cf = _intArray3(ParetoCheckedList01.SelectedIndex + 1) : CB = GetCheckBox28() : P = Button093 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.SLab(cf).CustomFont) : Button093 = CType(P, ButtonNC) : SetCheckBox2(CType(CB, CheckBoxNC))
-            Case GetCheckBox12().Name : cg = _intArray3(ParetoCheckedList01.SelectedIndex + 1) : CB = GetCheckBox12() : P = Button082 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.SLab(cg).CustomLayout) : SetButton083(CType(P, ButtonNC)) : SetCheckBox1(CType(CB, CheckBoxNC))
-            Case GetCheckBox8().Name : ch = _intArray3(ParetoCheckedList01.SelectedIndex + 1) : CB = GetCheckBox8() : P = Panel73 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.SLab(ch).CustomSize) : SetPanel73(CType(P, PanelNC)) : SetCheckBox8(CType(CB, CheckBoxNC))
+            Case GetCheckBox28().Name : cf = _intArray3(ParetoCheckedList01.SelectedIndex + 1) : CB = GetCheckBox28() : P = Button093 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.SymbolLabels(cf).CustomFont) : Button093 = CType(P, ButtonNC) : SetCheckBox2(CType(CB, CheckBoxNC))
+            Case GetCheckBox12().Name : cg = _intArray3(ParetoCheckedList01.SelectedIndex + 1) : CB = GetCheckBox12() : P = Button082 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.SymbolLabels(cg).CustomLayout) : SetButton083(CType(P, ButtonNC)) : SetCheckBox1(CType(CB, CheckBoxNC))
+            Case GetCheckBox8().Name : ch = _intArray3(ParetoCheckedList01.SelectedIndex + 1) : CB = GetCheckBox8() : P = Panel73 : PlotRenderer3.ToggleControlAndFlag(CB, P, _barChart.Legend.SymbolLabels(ch).CustomSize) : SetPanel73(CType(P, PanelNC)) : SetCheckBox8(CType(CB, CheckBoxNC))
 
             ' The Title1 and Title2 entries are toggled per index 0 to 3. Each entry has its own
             ' panel.

@@ -22,15 +22,15 @@ Partial Public NotInheritable Class PieChartFrm
             ' Name; Select Case runs only the first matching Case.
             Select Case cb.Name
                 Case ShowLabelsCheck.Name
-                    PlotRenderer3.ToggleControlAndFlag(ShowLabelsCheck, ResetButton, _pieChart.PD.ShowSliceFill)
+                    PlotRenderer3.ToggleControlAndFlag(ShowLabelsCheck, ResetButton, _pieChart.PlotData.ShowSliceFill)
                 Case ShowPercentCheck.Name
-                    PlotRenderer3.ToggleControlAndFlag(ShowPercentCheck, SaveButton, _pieChart.PD.ShowSliceBorder)
+                    PlotRenderer3.ToggleControlAndFlag(ShowPercentCheck, SaveButton, _pieChart.PlotData.ShowSliceBorder)
                 Case CheckBoxSecond.Name
-                    PlotRenderer3.ToggleControlAndFlag(CheckBoxSecond, PanelThird, _pieChart.PD.ShowBackgroundFrame)
+                    PlotRenderer3.ToggleControlAndFlag(CheckBoxSecond, PanelThird, _pieChart.PlotData.ShowBackgroundFrame)
                 Case CheckBoxThird.Name
-                    PlotRenderer3.ToggleControlAndFlag(CheckBoxThird, PanelSixth, _pieChart.PD.ShowBackgroundFill)
+                    PlotRenderer3.ToggleControlAndFlag(CheckBoxThird, PanelSixth, _pieChart.PlotData.ShowBackgroundFill)
                 Case CheckBoxFourth.Name
-                    PlotRenderer3.ToggleControlAndFlag(CheckBoxFourth, PanelFifth, _pieChart.PD.ShowInteriorFill)
+                    PlotRenderer3.ToggleControlAndFlag(CheckBoxFourth, PanelFifth, _pieChart.PlotData.ShowInteriorFill)
                 Case CheckBox18.Name
                     ' Axes are indexed 0 to 3, and each index has its own label, line, reference,
                     ' tick and grid checkboxes.
@@ -114,13 +114,13 @@ Partial Public NotInheritable Class PieChartFrm
                     ' second item gives SelectedIndex 1, so GroupOrder(2) is read. With no
                     ' selection, SelectedIndex is -1 and GroupOrder(0) is read.
                     Dim G As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12.SelectedIndex + 1)
-                    PlotRenderer3.SetFlagFromCheckBox(GetCheckBox4, _pieChart.Legend.GLab(G).NewColumn)
+                    PlotRenderer3.SetFlagFromCheckBox(GetCheckBox4, _pieChart.Legend.GroupLabels(G).NewColumn)
                 Case GetCheckBoxNC6.Name
                     Dim G As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12.SelectedIndex + 1)
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBoxNC6, PanelNc2, _pieChart.Legend.GLab(G).ShowVertSpace)
+                    PlotRenderer3.ToggleControlAndFlag(GetCheckBoxNC6, PanelNc2, _pieChart.Legend.GroupLabels(G).ShowVertSpace)
                 Case GetCheckBoxNC28.Name
                     Dim G As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12.SelectedIndex + 1)
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBoxNC28, PanelNC24, _pieChart.Legend.GLab(G).CustomTitle)
+                    PlotRenderer3.ToggleControlAndFlag(GetCheckBoxNC28, PanelNC24, _pieChart.Legend.GroupLabels(G).CustomTitle)
                 Case CheckBox32.Name
                     ' One checkbox drives two panels and the ShowGroups flag together.
                     PlotRenderer3.SetDualControlsEnabled(CheckBox32, Panel8, LegendGroupsPanel, _pieChart.Legend.ShowGroups)
@@ -140,7 +140,7 @@ Partial Public NotInheritable Class PieChartFrm
                     FillLegendLabelItems(0)
                 Case CheckBoxTwo.Name
                     Dim G As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12.SelectedIndex + 1)
-                    PlotRenderer3.ToggleControlAndFlag(CheckBoxTwo, PanelSeven, _pieChart.Legend.GLab(G).CustomFont)
+                    PlotRenderer3.ToggleControlAndFlag(CheckBoxTwo, PanelSeven, _pieChart.Legend.GroupLabels(G).CustomFont)
                 Case GetCheckBox16.Name
                     Dim iterator As Integer = GetCheckedList18.SelectedIndex + 1
                     Dim labelType As Enums._CustomLabelType
@@ -161,7 +161,7 @@ Partial Public NotInheritable Class PieChartFrm
                     End Select
                 Case CheckBoxOne.Name
                     Dim G As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12.SelectedIndex + 1)
-                    PlotRenderer3.ToggleControlAndFlag(CheckBoxOne, Panel22, _pieChart.Legend.GLab(G).CustomLabel)
+                    PlotRenderer3.ToggleControlAndFlag(CheckBoxOne, Panel22, _pieChart.Legend.GroupLabels(G).CustomLabel)
                 Case GetCheckBox12.Name
                     Dim iterator As Integer = GetCheckedList18.SelectedIndex + 1
                     Dim labelType As Enums._CustomLabelType
@@ -177,7 +177,7 @@ Partial Public NotInheritable Class PieChartFrm
                     End Select
                 Case CheckBoxThree.Name
                     Dim G As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12.SelectedIndex + 1)
-                    PlotRenderer3.ToggleControlAndFlag(CheckBoxThree, PanelSix, _pieChart.Legend.GLab(G).CustomLayout)
+                    PlotRenderer3.ToggleControlAndFlag(CheckBoxThree, PanelSix, _pieChart.Legend.GroupLabels(G).CustomLayout)
                 Case GetCheckBox143.Name
                     Dim iterator As Integer = GetCheckedList18.SelectedIndex + 1
                     Dim labelType As Enums._CustomLabelType
@@ -193,7 +193,7 @@ Partial Public NotInheritable Class PieChartFrm
                     End Select
                 Case GetCheckBox2.Name
                     Dim G As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12.SelectedIndex + 1)
-                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox2, Panel72, _pieChart.Legend.GLab(G).CustomSize)
+                    PlotRenderer3.ToggleControlAndFlag(GetCheckBox2, Panel72, _pieChart.Legend.GroupLabels(G).CustomSize)
                 Case CheckShowConnectingLines.Name
                     PlotRenderer3.ToggleControlAndFlag(CheckShowConnectingLines, Panel108, _pieChart.ConnectingLines.ShowGroups)
                     ' Refreshes enabling and refills the connecting-line list from index 0 after
@@ -232,7 +232,7 @@ Partial Public NotInheritable Class PieChartFrm
                     ' Marks the Y range as changed before the integers-only flag is set from the
                     ' checkbox.
                     _exYRangeChanged = 1
-                    PlotRenderer3.SetFlagFromCheckBox(CheckBoxFirst, _pieChart.Ex.YIntsOnly)
+                    PlotRenderer3.SetFlagFromCheckBox(CheckBoxFirst, _pieChart.DataLimits.YIntsOnly)
             End Select
             ' Runs after every check change once loaded, including for a sender whose Name matches
             ' no Case.

@@ -107,98 +107,98 @@ Namespace ZENDEZO
                     Case Button032.Name
                         _currentCode = 1
                         Btn = Button032
-                        AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title1(2), StringTable.ReadString(48287), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Labs.Title1(2), StringTable.ReadString(48287), _dialogMode)
                         Button032 = DirectCast(Btn, ButtonNC)
                     Case Button05.Name
                         _currentCode = 2
                         Btn = Button05
-                        AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title2(2), StringTable.ReadString(48354), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Labs.Title2(2), StringTable.ReadString(48354), _dialogMode)
                         Button052 = DirectCast(Btn, ButtonNC)
                     Case Button062.Name
                         _currentCode = 3
                         Btn = Button062
-                        AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title1(3), StringTable.ReadString(48421), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Labs.Title1(3), StringTable.ReadString(48421), _dialogMode)
                         Button062 = DirectCast(Btn, ButtonNC)
                     Case Button04.Name
                         _currentCode = 4
                         Btn = Button04
-                        AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title2(3), StringTable.ReadString(48494), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Labs.Title2(3), StringTable.ReadString(48494), _dialogMode)
                         Button042 = DirectCast(Btn, ButtonNC)
                     Case Button152.Name
                         _currentCode = 5
                         Btn = Button152
-                        AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title1(0), StringTable.ReadString(48567), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Labs.Title1(0), StringTable.ReadString(48567), _dialogMode)
                         Button152 = DirectCast(Btn, ButtonNC)
                     Case Button133.Name
                         _currentCode = 6
                         Btn = Button133
-                        AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title2(0), StringTable.ReadString(48636), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Labs.Title2(0), StringTable.ReadString(48636), _dialogMode)
                         Button132 = DirectCast(Btn, ButtonNC)
                     Case Button11.Name
                         _currentCode = 7
                         Btn = Button11
-                        AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title1(1), StringTable.ReadString(48705), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Labs.Title1(1), StringTable.ReadString(48705), _dialogMode)
                         Button113 = DirectCast(Btn, ButtonNC)
                     Case Button9.Name
                         _currentCode = 8
                         Btn = Button9
-                        AxisHelper.EditTextButton(Btn, _pieChart.Labs.Title2(1), StringTable.ReadString(48776), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Labs.Title2(1), StringTable.ReadString(48776), _dialogMode)
                         Button9 = DirectCast(Btn, ButtonNC)
                     Case Button022.Name
                         _currentCode = 9
                         Btn = Button022
-                        AxisHelper.EditTextButton(Btn, _pieChart.Legend.Label, StringTable.ReadString(48847), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Legend.Label, StringTable.ReadString(48847), _dialogMode)
                         Button022 = DirectCast(Btn, ButtonNC)
                     Case Button2.Name
                         _currentCode = 34
                         Btn = Button2
-                        AxisHelper.EditTextButton(Btn, _pieChart.Legend.Label2, StringTable.ReadString(48910), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Legend.Label2, StringTable.ReadString(48910), _dialogMode)
                         Button2 = DirectCast(Btn, ButtonNC)
                     Case Button13.Name
                         _currentCode = 10
                         Btn = Button13
-                        AxisHelper.EditTextButton(Btn, _pieChart.Axis(0).Ref.Label, StringTable.ReadString(48973), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Axis(0).Ref.Label, StringTable.ReadString(48973), _dialogMode)
                         Button133 = DirectCast(Btn, ButtonNC)
                     Case Button15.Name
                         _currentCode = 11
                         Btn = Button15
-                        AxisHelper.EditTextButton(Btn, _pieChart.Axis(1).Ref.Label, StringTable.ReadString(49048), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Axis(1).Ref.Label, StringTable.ReadString(49048), _dialogMode)
                         Button1 = DirectCast(Btn, ButtonNC)
                     Case Button3.Name
                         _currentCode = 12
                         Btn = Button3
-                        AxisHelper.EditTextButton(Btn, _pieChart.Axis(2).Ref.Label, StringTable.ReadString(49125), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Axis(2).Ref.Label, StringTable.ReadString(49125), _dialogMode)
                         Button3 = DirectCast(Btn, ButtonNC)
                     Case Button142.Name
                         _currentCode = 13
                         Btn = Button142
-                        AxisHelper.EditTextButton(Btn, _pieChart.Axis(3).Ref.Label, StringTable.ReadString(49198), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Axis(3).Ref.Label, StringTable.ReadString(49198), _dialogMode)
                         Button143 = DirectCast(Btn, ButtonNC)
                     Case Button072.Name
                         _currentCode = 14
                         Btn = Button072
-                        AxisHelper.EditTextButton(Btn, _pieChart.Axis(0).Label, StringTable.ReadString(49277), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Axis(0).Label, StringTable.ReadString(49277), _dialogMode)
                         Button07 = DirectCast(Btn, ButtonNC)
                     Case Button132.Name
                         _currentCode = 15
                         Btn = Button132
-                        AxisHelper.EditTextButton(Btn, _pieChart.Axis(1).Label, StringTable.ReadString(49352), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Axis(1).Label, StringTable.ReadString(49352), _dialogMode)
                         Button13 = DirectCast(Btn, ButtonNC)
                     Case Button08.Name
                         _currentCode = 16
                         Btn = Button08
-                        AxisHelper.EditTextButton(Btn, _pieChart.Axis(2).Label, StringTable.ReadString(49429), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Axis(2).Label, StringTable.ReadString(49429), _dialogMode)
                         Button082 = DirectCast(Btn, ButtonNC)
                     Case Button112.Name
                         _currentCode = 17
                         Btn = Button112
-                        AxisHelper.EditTextButton(Btn, _pieChart.Axis(3).Label, StringTable.ReadString(49502), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Axis(3).Label, StringTable.ReadString(49502), _dialogMode)
                         Button11 = DirectCast(Btn, ButtonNC)
                     ' ButtonFive is a field and is edited in place, so it has no setter
                     ' write-back.
                     Case ButtonFive.Name
                         _currentCode = 18
-                        AxisHelper.EditTextButton(ButtonFive, _pieChart.Legend.GLab(0).TxT, StringTable.ReadString(49581), _dialogMode)
+                        AxisHelper.EditTextFormat(ButtonFive, _pieChart.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), _dialogMode)
                     ' Index 0 of each pie label list (outside labels, values, percents) holds the
                     ' entry edited by these three buttons.
                     Case ButtonSlot52.Name
@@ -218,19 +218,19 @@ Namespace ZENDEZO
                         Button73 = DirectCast(Btn, ButtonNC)
                     Case ButtonSeven.Name
                         _currentCode = 19
-                        AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), _pieChart.Legend.GLab(0).TxT, _dialogMode)
+                        AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), _pieChart.Legend.GroupLabels(0).TxT, _dialogMode)
                     Case ButtonSix.Name
                         _currentCode = 20
                         ' List rows are 0-based and the order arrays 1-based, hence the +1. With
                         ' no selection SelectedIndex is -1, which gives 0. GroupOrder maps a row
                         ' to a group number; for example, the third row gives GroupOrder(3).
                         Dim GroupPos As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12().SelectedIndex + 1)
-                        AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & GroupPos.ToString() & StringTable.ReadString(49740), _pieChart.Legend.GLab(GroupPos).TxT, _dialogMode)
+                        AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & GroupPos.ToString() & StringTable.ReadString(49740), _pieChart.Legend.GroupLabels(GroupPos).TxT, _dialogMode)
                     Case ButtonMain.Name
                         _currentCode = 21
                         Dim GroupPos As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12().SelectedIndex + 1)
                         Btn = ButtonMain
-                        AxisHelper.EditTextButton(Btn, _pieChart.Legend.GLab(GroupPos).TxT, StringTable.ReadString(49713) & GroupPos.ToString() & StringTable.ReadString(49767), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Legend.GroupLabels(GroupPos).TxT, StringTable.ReadString(49713) & GroupPos.ToString() & StringTable.ReadString(49767), _dialogMode)
                         ButtonMain = DirectCast(Btn, ButtonNC)
                     Case GetButton6().Name
                         _currentCode = 821
@@ -258,12 +258,12 @@ Namespace ZENDEZO
                         _currentCode = 35
                         Dim GroupPos As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12().SelectedIndex + 1)
                         Btn = ButtonNC32
-                        AxisHelper.EditTextButton(Btn, _pieChart.Legend.GLab(GroupPos).Title, StringTable.ReadString(50322), _dialogMode)
+                        AxisHelper.EditTextFormat(Btn, _pieChart.Legend.GroupLabels(GroupPos).Title, StringTable.ReadString(50322), _dialogMode)
                         ButtonNC33 = DirectCast(Btn, ButtonNC)
                     Case ButtonNC30.Name
                         _currentCode = 36
                         Dim GroupPos As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12().SelectedIndex + 1)
-                        AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & GroupPos.ToString() & StringTable.ReadString(50403), _pieChart.Legend.GLab(GroupPos).Title, _dialogMode)
+                        AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & GroupPos.ToString() & StringTable.ReadString(50403), _pieChart.Legend.GroupLabels(GroupPos).Title, _dialogMode)
                     Case Button113.Name
                         _currentCode = 201
                         Btn = Button113
@@ -324,7 +324,7 @@ Namespace ZENDEZO
                     Case ButtonThree.Name
                         _currentCode = 321
                         ' The comment edited is the one at the selected row + 1.
-                        AxisHelper.EditTextButton(ButtonThree, _pieChart.Labs.Comments(GetCheckedListBox20().SelectedIndex + 1), StringTable.ReadString(51897), _dialogMode)
+                        AxisHelper.EditTextFormat(ButtonThree, _pieChart.Labs.Comments(GetCheckedListBox20().SelectedIndex + 1), StringTable.ReadString(51897), _dialogMode)
                     Case BtnValueFormat.Name
                         _currentCode = 322
                         AxisHelper.EditNumberFormat(StringTable.ReadString(314153), _pieChart.LegendLabelsValues.LabelFormat, _dialogMode)
@@ -340,10 +340,10 @@ Namespace ZENDEZO
                             .Active = 1
                             ' A new line spans the reference range of axis 2 for X and of axis 0
                             ' for Y, and copies its line style from the previous last line.
-                            .X1 = CStr(_pieChart.Axis(2).Ref.Minimum)
-                            .X2 = CStr(_pieChart.Axis(2).Ref.Maximum)
-                            .Y1 = CStr(_pieChart.Axis(0).Ref.Minimum)
-                            .Y2 = CStr(_pieChart.Axis(0).Ref.Maximum)
+                            .X12 = CStr(_pieChart.Axis(2).Ref.Minimum)
+                            .X22 = CStr(_pieChart.Axis(2).Ref.Maximum)
+                            .Y12 = CStr(_pieChart.Axis(0).Ref.Minimum)
+                            .Y22 = CStr(_pieChart.Axis(0).Ref.Maximum)
                             .Line = CType(_pieChart.Line(_pieChart.NumLines - 1).Line.Clone(), LegendStructures.LineGroupsStructure)
                         End With
                         ' VLab holds the line labels first and the extra-line labels after them,
@@ -352,26 +352,26 @@ Namespace ZENDEZO
                         Dim OldNumVLab As Integer = _pieChart.Legend.NumVLab
                         Dim OldVLab(OldNumVLab) As LegendStructures.LegendGroupType
                         For I As Integer = 0 To _pieChart.Legend.NumVLab
-                            OldVLab(I) = CType(_pieChart.Legend.VLab(I).Clone(), LegendStructures.LegendGroupType)
+                            OldVLab(I) = CType(_pieChart.Legend.ValueLabels2(I).Clone(), LegendStructures.LegendGroupType)
                         Next
                         ' Example: NumLines goes from 2 to 3 with 1 extra line. Old VLab(0..3)
                         ' becomes new VLab(0..4): entries 0..2 are copied, 3 is newly configured,
                         ' and old 3 moves to 4.
                         _pieChart.Legend.NumVLab = _pieChart.NumLines + _pieChart.NumExtraLines
-                        ReDim _pieChart.Legend.VLab(_pieChart.Legend.NumVLab)
+                        ReDim _pieChart.Legend.ValueLabels2(_pieChart.Legend.NumVLab)
                         Dim Nloop As Integer = 0
                         For I As Integer = 0 To _pieChart.NumLines
                             If I < _pieChart.NumLines Then
-                                _pieChart.Legend.VLab(I) = CType(OldVLab(I).Clone(), LegendStructures.LegendGroupType)
+                                _pieChart.Legend.ValueLabels2(I) = CType(OldVLab(I).Clone(), LegendStructures.LegendGroupType)
                             Else
-                                PlotRenderer3.ConfigureLegendGroup(3, _pieChart.NumLines, _pieChart.Legend.VLab(I))
+                                PlotRenderer3.ConfigureLegendGroup(3, _pieChart.NumLines, _pieChart.Legend.ValueLabels2(I))
                             End If
                             Nloop = Nloop + 1
                         Next
                         ' Extra-line labels shift up by one slot to make room for the new line
                         ' label.
                         For I As Integer = 1 To _pieChart.NumExtraLines
-                            _pieChart.Legend.VLab(I + _pieChart.NumLines) = CType(OldVLab(I + _pieChart.NumLines - 1).Clone(), LegendStructures.LegendGroupType)
+                            _pieChart.Legend.ValueLabels2(I + _pieChart.NumLines) = CType(OldVLab(I + _pieChart.NumLines - 1).Clone(), LegendStructures.LegendGroupType)
                         Next
                         ' The new line sits at array index NumLines, which is list row NumLines -
                         ' 1.
@@ -382,7 +382,7 @@ Namespace ZENDEZO
                         ' removed at the same index so the labels stay aligned with the lines.
                         If _pieChart.NumLines > 1 And LineIndex >= 0 Then
                             PlotFormFactory.RemoveArrayItem(_pieChart.NumLines, LineIndex, _pieChart.Line)
-                            PlotFormFactory.RemoveArrayItem(_pieChart.Legend.NumVLab, LineIndex, _pieChart.Legend.VLab)
+                            PlotFormFactory.RemoveArrayItem(_pieChart.Legend.NumVLab, LineIndex, _pieChart.Legend.ValueLabels2)
                             FillLineItems(_pieChart.NumLines - 1)
                         End If
                     Case ButtonTwo.Name
@@ -429,8 +429,8 @@ Namespace ZENDEZO
                         ' The legend symbol label count follows NumRefs, and the new label slot is
                         ' set up as a type-4 legend group.
                         _pieChart.Legend.NumSLab = _pieChart.ExtraSymbols.NumRefs
-                        ReDim Preserve _pieChart.Legend.SLab(_pieChart.ExtraSymbols.NumRefs)
-                        PlotRenderer3.ConfigureLegendGroup(4, _pieChart.ExtraSymbols.NumRefs, _pieChart.Legend.SLab(_pieChart.ExtraSymbols.NumRefs))
+                        ReDim Preserve _pieChart.Legend.SymbolLabels(_pieChart.ExtraSymbols.NumRefs)
+                        PlotRenderer3.ConfigureLegendGroup(4, _pieChart.ExtraSymbols.NumRefs, _pieChart.Legend.SymbolLabels(_pieChart.ExtraSymbols.NumRefs))
                         FillExtraSymbolItems(SymbolIndex)
                     Case Button08.Name
                         Dim SymbolIndex As Integer = GetCheckedListBox18().SelectedIndex + 1
@@ -448,7 +448,7 @@ Namespace ZENDEZO
                             PlotFormFactory.RemoveArrayItem(_pieChart.ExtraSymbols.NumRefs, SymbolIndex, _pieChart.ExtraSymbols.Ref)
                             ' Value is passed the group count captured before the removals began.
                             PlotFormFactory.RemoveArrayItem(NumGroups, SymbolIndex, _pieChart.ExtraSymbols.Value)
-                            PlotFormFactory.RemoveArrayItem(_pieChart.Legend.NumSLab, SymbolIndex, _pieChart.Legend.SLab)
+                            PlotFormFactory.RemoveArrayItem(_pieChart.Legend.NumSLab, SymbolIndex, _pieChart.Legend.SymbolLabels)
                             FillExtraSymbolItems(NewIndex)
                         End If
                     Case Button04.Name

@@ -493,54 +493,54 @@ Partial Public NotInheritable Class RosePlotFrm
         optionPanel = Me.LegendPanel
         ' Here too the names differ from the settings. GridCheckBox holds ShowBackgroundFrame,
         ' LabelsCheckBox holds ShowBackgroundFill, and AxesCheckBox holds ShowInteriorFill.
-        Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.PD.ShowBackgroundFrame)
+        Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.PlotData.ShowBackgroundFrame)
         Me.LegendPanel2 = optionPanel
         Me.GridCheckBox = optionCheck
         optionCheck = Me.LabelsCheckBox
         optionPanel = Me.FooterPanel
-        Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.PD.ShowBackgroundFill)
+        Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.PlotData.ShowBackgroundFill)
         Me.FooterPanel2 = optionPanel
         Me.LabelsCheckBox = optionCheck
         optionCheck = Me.AxesCheckBox
         optionPanel = Me.InnerPanel
-        Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.PD.ShowInteriorFill)
+        Me.BindCheckToPanel(optionCheck, optionPanel, _rosePlot.PlotData.ShowInteriorFill)
         Me.InnerPanel = optionPanel
         Me.AxesCheckBox = optionCheck
         dropButton = Me.ExportSplitButton2
-        Me.InitLineGroupButton(dropButton, _rosePlot.PD.BackgroundFrame)
+        Me.InitLineGroupButton(dropButton, _rosePlot.PlotData.BackgroundFrame)
         Me.ExportSplitButton = dropButton
         dropButton = Me.SplitButtonSlot054
-        Me.InitFillSplitButton(dropButton, _rosePlot.PD.BackgroundFill)
+        Me.InitFillSplitButton(dropButton, _rosePlot.PlotData.BackgroundFill)
         Me.SplitButtonSlot055 = dropButton
         dropButton = Me.SplitButtonSlot052
-        Me.InitFillSplitButton(dropButton, _rosePlot.PD.InteriorFill)
+        Me.InitFillSplitButton(dropButton, _rosePlot.PlotData.InteriorFill)
         Me.SplitButtonSlot053 = dropButton
         spinBox = Me.SpinBoxNC6
-        Me.SetSpinBoxValue(spinBox, _rosePlot.PD.BackgroundTransparency)
+        Me.SetSpinBoxValue(spinBox, _rosePlot.PlotData.BackgroundTransparency)
         Me.SpinBoxNC6 = spinBox
         spinBox = Me.SpinBoxNC5
-        Me.SetSpinBoxValue(spinBox, _rosePlot.PD.InteriorTransparency)
+        Me.SetSpinBoxValue(spinBox, _rosePlot.PlotData.InteriorTransparency)
         Me.SpinBoxNC5 = spinBox
         spinBox = Me.SpinBoxNC1
         ' The page margins are loaded in the order 2, 3, 0, 1 into SpinBoxNc1 to SpinBoxNc4. The
         ' tie is by index, so swapping the Margin index in two of these blocks swaps which margin
         ' each box edits.
-        Me.SetSpinBoxValue(spinBox, _rosePlot.PD.Margin(2))
+        Me.SetSpinBoxValue(spinBox, _rosePlot.PlotData.Margin(2))
         Me.SpinBoxNC1 = spinBox
         spinBox = Me.SpinBoxNC2
-        Me.SetSpinBoxValue(spinBox, _rosePlot.PD.Margin(3))
+        Me.SetSpinBoxValue(spinBox, _rosePlot.PlotData.Margin(3))
         Me.SpinBoxNC2 = spinBox
         spinBox = Me.SpinBoxNC4
-        Me.SetSpinBoxValue(spinBox, _rosePlot.PD.Margin(0))
+        Me.SetSpinBoxValue(spinBox, _rosePlot.PlotData.Margin(0))
         Me.SpinBoxNC4 = spinBox
         spinBox = Me.SpinBoxNC3
-        Me.SetSpinBoxValue(spinBox, _rosePlot.PD.Margin(1))
+        Me.SetSpinBoxValue(spinBox, _rosePlot.PlotData.Margin(1))
         Me.SpinBoxNC3 = spinBox
         spinBox = Me.SpinBox05
-        Me.SetSpinBoxValue(spinBox, _rosePlot.PD.DataHeight)
+        Me.SetSpinBoxValue(spinBox, _rosePlot.PlotData.DataHeight)
         Me.SpinBox05 = spinBox
         spinBox = Me.SpinBox04
-        Me.SetSpinBoxValue(spinBox, _rosePlot.PD.DataWidth)
+        Me.SetSpinBoxValue(spinBox, _rosePlot.PlotData.DataWidth)
         Me.SpinBox04 = spinBox
         ' These five panels are disabled on every load, whatever the stored settings are.
         Me.PanelNC5().Enabled = False
@@ -600,55 +600,55 @@ Partial Public NotInheritable Class RosePlotFrm
         optionCheck = Me.GetCheckBox82()
         ' The NewColumn flags for the group, text, value and size labels are bound to check boxes
         ' only, with no panel. Each reads element 1 of its label array.
-        Me.BindCheckToState(optionCheck, _rosePlot.Legend.GLab(1).NewColumn)
+        Me.BindCheckToState(optionCheck, _rosePlot.Legend.GroupLabels(1).NewColumn)
         Me.CheckBox83 = optionCheck
         optionCheck = Me.GetCheckBox7()
-        Me.BindCheckToState(optionCheck, _rosePlot.Legend.TLab(1).NewColumn)
+        Me.BindCheckToState(optionCheck, _rosePlot.Legend.TextLabels(1).NewColumn)
         Me.CheckBox7 = optionCheck
         optionCheck = Me.CheckBoxNC3()
-        Me.BindCheckToState(optionCheck, _rosePlot.Legend.VLab(1).NewColumn)
+        Me.BindCheckToState(optionCheck, _rosePlot.Legend.ValueLabels2(1).NewColumn)
         Me.CheckBoxNC3 = optionCheck
         optionCheck = Me.GetCheckBoxSlot43()
-        Me.BindCheckToState(optionCheck, _rosePlot.Legend.SLab(1).NewColumn)
+        Me.BindCheckToState(optionCheck, _rosePlot.Legend.SymbolLabels(1).NewColumn)
         Me.CheckBoxSlot43 = optionCheck
         optionCheck = Me.GetCheckBox104()
         extraPanel = Me.Panel100
-        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.GLab(1).ShowVertSpace)
+        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.GroupLabels(1).ShowVertSpace)
         Me.Panel101 = extraPanel
         Me.CheckBox105 = optionCheck
         optionCheck = Me.GetCheckBox6()
         extraPanel = Me.Panel11
-        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.TLab(1).ShowVertSpace)
+        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.TextLabels(1).ShowVertSpace)
         Me.Panel11 = extraPanel
         Me.CheckBox6 = optionCheck
         optionCheck = Me.CheckBoxNC2()
         extraPanel = Me.PanelNC7()
-        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.VLab(1).ShowVertSpace)
+        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.ValueLabels2(1).ShowVertSpace)
         Me.PanelNC7 = extraPanel
         Me.CheckBoxNC2 = optionCheck
         optionCheck = Me.GetCheckBoxSlot42()
         extraPanel = Me.PanelSlot40
-        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.SLab(1).ShowVertSpace)
+        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.SymbolLabels(1).ShowVertSpace)
         Me.PanelSlot40 = extraPanel
         Me.CheckBoxSlot42 = optionCheck
         optionCheck = Me.GetCheckBox1()
         extraPanel = Me.Panel2
-        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.GLab(1).CustomTitle)
+        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.GroupLabels(1).CustomTitle)
         Me.Panel2 = extraPanel
         Me.CheckBox1 = optionCheck
         optionCheck = Me.GetCheckBox5()
         extraPanel = Me.panel10
-        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.TLab(1).CustomTitle)
+        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.TextLabels(1).CustomTitle)
         Me.panel10 = extraPanel
         Me.CheckBox5 = optionCheck
         optionCheck = Me.CheckBoxNC1()
         extraPanel = Me.PanelNC6()
-        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.VLab(1).CustomTitle)
+        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.ValueLabels2(1).CustomTitle)
         Me.PanelNC6 = extraPanel
         Me.CheckBoxNC1 = optionCheck
         optionCheck = Me.GetCheckBoxSlot39()
         extraPanel = Me.PanelSlot35
-        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.SLab(1).CustomTitle)
+        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.SymbolLabels(1).CustomTitle)
         Me.PanelSlot35 = extraPanel
         Me.CheckBoxSlot39 = optionCheck
         Dim legendLabelItems As String = StringTable.ReadString(60160)
@@ -719,20 +719,20 @@ Partial Public NotInheritable Class RosePlotFrm
         Me.WireButtonClick(actionButton)
         Me.ButtonSlot50 = actionButton
         spinBox = Me.SecondSpinBox
-        Me.SetSpinBoxValue(spinBox, _rosePlot.Ex.NumGroups)
+        Me.SetSpinBoxValue(spinBox, _rosePlot.Extents.NumGroups)
         Me.SecondSpinBox = spinBox
         spinBox = Me.SpinBox
-        Me.SetSpinBoxValue(spinBox, _rosePlot.Ex.NumPointsPerGroup)
+        Me.SetSpinBoxValue(spinBox, _rosePlot.Extents.NumPointsPerGroup)
         Me.SpinBox = spinBox
         Dim yRangeItems As String = StringTable.ReadString(60213)
         comboBox = Me.ScaleComboBox
-        Me.SetComboBoxText(comboBox, yRangeItems, CStr(_rosePlot.Ex.YMin))
+        Me.SetComboBoxText(comboBox, yRangeItems, CStr(_rosePlot.Extents.YMin))
         Me.ScaleComboBox2 = comboBox
         comboBox = Me.SeriesComboBox2
-        Me.SetComboBoxText(comboBox, yRangeItems, CStr(_rosePlot.Ex.YMax))
+        Me.SetComboBoxText(comboBox, yRangeItems, CStr(_rosePlot.Extents.YMax))
         Me.SeriesComboBox2 = comboBox
         optionCheck = Me.MainCheckBox
-        Me.BindCheckToState(optionCheck, _rosePlot.Ex.YIntsOnly)
+        Me.BindCheckToState(optionCheck, _rosePlot.Extents.YIntsOnly)
         Me.MainCheckBox = optionCheck
         actionButton = Me.RunButton
         Me.WireButtonClick(actionButton)
@@ -742,7 +742,7 @@ Partial Public NotInheritable Class RosePlotFrm
         ' log radio and disables the tool panel. Ex.Custom 1 checks the linear radio and enables
         ' it. Any other value changes neither.
         If Not _handlersActive Then
-            Select Case _rosePlot.Ex.Custom
+            Select Case _rosePlot.Extents.Custom
                 Case 0
                     Me.GetLogRadio().Checked = True
                     Me.GetToolPanel().Enabled = False
@@ -819,10 +819,10 @@ Partial Public NotInheritable Class RosePlotFrm
         Me.SetComboBoxIndex(comboBox, symbolSizeItems, _rosePlot.Legend.SLabUseActualSymSize)
         Me.ComboBoxNC1 = comboBox
         comboBox = Me.GetComboBox9()
-        Me.SetComboBoxIndex(comboBox, labelOrderItems, _rosePlot.Legend.TLab(1).LabelOrder)
+        Me.SetComboBoxIndex(comboBox, labelOrderItems, _rosePlot.Legend.TextLabels(1).LabelOrder)
         Me.ComboBox9 = comboBox
         textBox = Me.GetTextBox1()
-        Me.SetTextBoxText(1, textBox, _rosePlot.Legend.TLab(1).CombiningText)
+        Me.SetTextBoxText(1, textBox, _rosePlot.Legend.TextLabels(1).CombiningText)
         Me.TextBox12 = textBox
         comboBox = Me.ComboBox74
         Me.SetComboBoxIndex(comboBox, columnCountItems, _rosePlot.Legend.NumColumns)
@@ -843,7 +843,7 @@ Partial Public NotInheritable Class RosePlotFrm
         Me.SetComboBoxIndex(comboBox, widthSourceItems, _rosePlot.Legend.TLabWidthSource)
         Me.ComboBoxSlot22 = comboBox
         comboBox = Me.GetComboBox8()
-        Me.SetComboBoxIndex(comboBox, showSymbolItems, _rosePlot.Legend.TLab(1).ShowSymbols)
+        Me.SetComboBoxIndex(comboBox, showSymbolItems, _rosePlot.Legend.TextLabels(1).ShowSymbols)
         Me.ComboBox8 = comboBox
         comboBox = Me.PlotTypeCombo
         Me.SetComboBoxIndex(comboBox, textColorSourceItems, _rosePlot.Legend.VLabColorSource)
@@ -872,69 +872,69 @@ Partial Public NotInheritable Class RosePlotFrm
             Me.PanelNC13().Enabled = True
         End If
         spinBox = Me.GetSpinBox102()
-        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.GLab(1).VerticalSpace)
+        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.GroupLabels(1).VerticalSpace)
         Me.SpinBox103 = spinBox
         spinBox = Me.GetSpinBox1()
-        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.TLab(1).VerticalSpace)
+        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.TextLabels(1).VerticalSpace)
         Me.SpinBox1 = spinBox
         spinBox = Me.SpinBoxNC2()
-        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.VLab(1).VerticalSpace)
+        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.ValueLabels2(1).VerticalSpace)
         Me.SpinBoxNC2 = spinBox
         spinBox = Me.GetSpinBoxSlot41()
-        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.SLab(1).VerticalSpace)
+        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.SymbolLabels(1).VerticalSpace)
         Me.SpinBoxSlot41 = spinBox
         ' Elements 0 and 1 of GLab and SLab are loaded into separate symbol size boxes. TLab and
         ' VLab do the same for width and length, so both slots are edited on this page.
         spinBox = Me.SpinBox04
-        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.GLab(0).SymbolSize)
+        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.GroupLabels(0).SymbolSize)
         Me.SpinBox04 = spinBox
         spinBox = Me.GetThirdSpinBox()
-        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.GLab(1).SymbolSize)
+        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.GroupLabels(1).SymbolSize)
         Me.ThirdSpinBox = spinBox
         spinBox = Me.SpinBoxNC1()
-        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.SLab(0).SymbolSize)
+        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.SymbolLabels(0).SymbolSize)
         Me.SpinBoxNC1 = spinBox
         spinBox = Me.GetSpinBoxSlot45()
-        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.SLab(1).SymbolSize)
+        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.SymbolLabels(1).SymbolSize)
         Me.SpinBoxSlot45 = spinBox
         spinBox = Me.SpinBoxSlot17
-        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.TLab(0).Width)
+        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.TextLabels(0).Width)
         Me.SpinBoxSlot17 = spinBox
         spinBox = Me.GetSpinBoxSlot03()
-        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.TLab(1).Width)
+        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.TextLabels(1).Width)
         Me.SpinBoxSlot03 = spinBox
         spinBox = Me.SpinBoxSlot19
-        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.TLab(0).Length)
+        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.TextLabels(0).Length)
         Me.SpinBoxSlot19 = spinBox
         spinBox = Me.GetSpinBox2()
-        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.TLab(1).Length)
+        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.TextLabels(1).Length)
         Me.SpinBoxSlot01 = spinBox
         spinBox = Me.SpinBoxNC5()
-        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.VLab(0).Width)
+        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.ValueLabels2(0).Width)
         Me.SpinBoxNC5 = spinBox
         spinBox = Me.SpinBoxNC6()
-        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.VLab(0).Length)
+        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.ValueLabels2(0).Length)
         Me.SpinBoxNC6 = spinBox
         spinBox = Me.SpinBoxNC4()
-        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.VLab(1).Width)
+        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.ValueLabels2(1).Width)
         Me.SpinBoxNC4 = spinBox
         spinBox = Me.SpinBoxNC3()
-        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.VLab(1).Length)
+        Me.SetSpinBoxValue(spinBox, _rosePlot.Legend.ValueLabels2(1).Length)
         Me.SpinBoxNC3 = spinBox
         textBox = Me.GetTextBox12()
-        Me.SetTextBoxText(1, textBox, _rosePlot.Legend.GLab(1).Title.Text)
+        Me.SetTextBoxText(1, textBox, _rosePlot.Legend.GroupLabels(1).Title.Text)
         Me.TextBox1 = textBox
         textBox = Me.GetTextBox2()
-        Me.SetTextBoxText(1, textBox, _rosePlot.Legend.TLab(1).Title.Text)
+        Me.SetTextBoxText(1, textBox, _rosePlot.Legend.TextLabels(1).Title.Text)
         Me.TextBox2 = textBox
         textBox = Me.TextBoxNC1()
-        Me.SetTextBoxText(1, textBox, _rosePlot.Legend.VLab(1).Title.Text)
+        Me.SetTextBoxText(1, textBox, _rosePlot.Legend.ValueLabels2(1).Title.Text)
         Me.TextBoxNC1 = textBox
         textBox = Me.GetTextBoxSlot38()
-        Me.SetTextBoxText(1, textBox, _rosePlot.Legend.SLab(1).Title.Text)
+        Me.SetTextBoxText(1, textBox, _rosePlot.Legend.SymbolLabels(1).Title.Text)
         Me.TextBoxSlot38 = textBox
         textBox = Me.GetTextBox06()
-        Me.SetTextBoxText(1, textBox, _rosePlot.Legend.GLab(1).TxT.Text)
+        Me.SetTextBoxText(1, textBox, _rosePlot.Legend.GroupLabels(1).TxT.Text)
         Me.TextBox06 = textBox
         ' The combining text list also depends on the sheet option, but this one is matched by
         ' text. TLab(1).TxT.Text is shown against the On list or the Off list, whichever applies
@@ -946,92 +946,92 @@ Partial Public NotInheritable Class RosePlotFrm
                 combineTextItems = StringTable.ReadString(61786)
         End Select
         comboBox = Me.GetComboBoxSlot08()
-        Me.SetComboBoxText(comboBox, combineTextItems, _rosePlot.Legend.TLab(1).TxT.Text)
+        Me.SetComboBoxText(comboBox, combineTextItems, _rosePlot.Legend.TextLabels(1).TxT.Text)
         Me.ComboBoxSlot08 = comboBox
         textBox = Me.TextBoxNC2()
-        Me.SetTextBoxText(1, textBox, _rosePlot.Legend.VLab(1).TxT.Text)
+        Me.SetTextBoxText(1, textBox, _rosePlot.Legend.ValueLabels2(1).TxT.Text)
         Me.TextBoxNC2 = textBox
         textBox = Me.GetTextBoxSlot48()
-        Me.SetTextBoxText(1, textBox, _rosePlot.Legend.SLab(1).TxT.Text)
+        Me.SetTextBoxText(1, textBox, _rosePlot.Legend.SymbolLabels(1).TxT.Text)
         Me.TextBoxSlot48 = textBox
         optionCheck = Me.GetCheckBox02()
         extraPanel = Me.Panel07
-        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.GLab(1).CustomFont)
+        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.GroupLabels(1).CustomFont)
         Me.Panel07 = extraPanel
         Me.CheckBox02 = optionCheck
         optionCheck = Me.GetCheckBox01()
         extraPanel = Me.Panel08
-        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.GLab(1).CustomLabel)
+        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.GroupLabels(1).CustomLabel)
         Me.Panel08 = extraPanel
         Me.CheckBox01 = optionCheck
         optionCheck = Me.GetCheckBox03()
         extraPanel = Me.Panel06
-        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.GLab(1).CustomLayout)
+        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.GroupLabels(1).CustomLayout)
         Me.Panel06 = extraPanel
         Me.CheckBox03 = optionCheck
         optionCheck = Me.GetCheckBox62()
         extraPanel = Me.Panel64
-        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.GLab(1).CustomSize)
+        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.GroupLabels(1).CustomSize)
         Me.Panel65 = extraPanel
         Me.CheckBox63 = optionCheck
         optionCheck = Me.GetCheckBox4()
         extraPanel = Me.panel8
-        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.TLab(1).ShowByGroups)
+        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.TextLabels(1).ShowByGroups)
         Me.panel8 = extraPanel
         Me.CheckBox4 = optionCheck
         optionCheck = Me.GetCheckBoxSlot13()
         extraPanel = Me.PanelSlot06
-        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.TLab(1).CustomFont)
+        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.TextLabels(1).CustomFont)
         Me.PanelSlot06 = extraPanel
         Me.CheckBoxSlot13 = optionCheck
         optionCheck = Me.GetCheckBoxSlot12()
         extraPanel = Me.PanelSlot04
-        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.TLab(1).CustomLayout)
+        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.TextLabels(1).CustomLayout)
         Me.PanelSlot04 = extraPanel
         Me.CheckBoxSlot12 = optionCheck
         optionCheck = Me.GetCheckBoxSlot11()
         extraPanel = Me.PanelSlot02
-        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.TLab(1).CustomWidth)
+        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.TextLabels(1).CustomWidth)
         Me.PanelSlot02 = extraPanel
         Me.CheckBoxSlot11 = optionCheck
         optionCheck = Me.GetCheckBoxSlot10()
         extraPanel = Me.Panel122
-        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.TLab(1).CustomLength)
+        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.TextLabels(1).CustomLength)
         Me.Panel122 = extraPanel
         Me.CheckBoxSlot10 = optionCheck
         optionCheck = Me.CheckBoxNC7()
         extraPanel = Me.PanelNC11()
-        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.VLab(1).CustomFont)
+        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.ValueLabels2(1).CustomFont)
         Me.PanelNC11 = extraPanel
         Me.CheckBoxNC7 = optionCheck
         optionCheck = Me.CheckBoxNC6()
         extraPanel = Me.PanelNC10()
-        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.VLab(1).CustomLayout)
+        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.ValueLabels2(1).CustomLayout)
         Me.PanelNC10 = extraPanel
         Me.CheckBoxNC6 = optionCheck
         optionCheck = Me.CheckBoxNC5()
         extraPanel = Me.PanelNC9()
-        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.VLab(1).CustomWidth)
+        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.ValueLabels2(1).CustomWidth)
         Me.PanelNC9 = extraPanel
         Me.CheckBoxNC5 = optionCheck
         optionCheck = Me.CheckBoxNC4()
         extraPanel = Me.PanelNC8()
-        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.VLab(1).CustomLength)
+        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.ValueLabels2(1).CustomLength)
         Me.PanelNC8 = extraPanel
         Me.CheckBoxNC4 = optionCheck
         optionCheck = Me.GetCheckBoxSlot55()
         extraPanel = Me.PanelSlot51
-        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.SLab(1).CustomFont)
+        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.SymbolLabels(1).CustomFont)
         Me.PanelSlot51 = extraPanel
         Me.CheckBoxNC8 = optionCheck
         optionCheck = Me.GetCheckBoxSlot54()
         extraPanel = Me.PanelSlot49
-        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.SLab(1).CustomLayout)
+        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.SymbolLabels(1).CustomLayout)
         Me.PanelSlot49 = extraPanel
         Me.CheckBoxSlot54 = optionCheck
         optionCheck = Me.GetCheckBoxSlot47()
         extraPanel = Me.PanelSlot44
-        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.SLab(1).CustomSize)
+        Me.BindCheckToPanel(optionCheck, extraPanel, _rosePlot.Legend.SymbolLabels(1).CustomSize)
         Me.PanelSlot44 = extraPanel
         Me.CheckBoxSlot47 = optionCheck
         ' The legend's inner margins and outer margins each use indices 0 to 3 in order. Each spin

@@ -34,7 +34,7 @@ Partial Public NotInheritable Class RosePlotFrm
             pnl = LegendPanel
             ' The checkbox state sets the stored flag and the enabled state of pnl together, so
             ' the two stay in step.
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.PD.ShowBackgroundFrame)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.PlotData.ShowBackgroundFrame)
             ' pnl and chk are passed back through their setters after the toggle. These casts need
             ' PanelNC and CheckBoxNC instances and throw otherwise.
             LegendPanel2 = CType(pnl, PanelNC)
@@ -44,7 +44,7 @@ Partial Public NotInheritable Class RosePlotFrm
         ElseIf nc = LabelsCheckBox.Name Then
             chk = LabelsCheckBox
             pnl = FooterPanel
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.PD.ShowBackgroundFill)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.PlotData.ShowBackgroundFill)
             FooterPanel2 = CType(pnl, PanelNC)
             LabelsCheckBox = CType(chk, CheckBoxNC)
 
@@ -52,7 +52,7 @@ Partial Public NotInheritable Class RosePlotFrm
         ElseIf nc = AxesCheckBox.Name Then
             chk = AxesCheckBox
             pnl = InnerPanel
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.PD.ShowInteriorFill)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.PlotData.ShowInteriorFill)
             InnerPanel = CType(pnl, PanelNC)
             AxesCheckBox = CType(chk, CheckBoxNC)
 
@@ -106,7 +106,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
             chk = GetCheckBox82()
             ' Stores NewColumn for the selected group only. No panel depends on this flag.
-            Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Legend.GLab(V1).NewColumn)
+            Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Legend.GroupLabels(V1).NewColumn)
             CheckBox83 = CType(chk, CheckBoxNC)
 
             'IDs for Legend Title New Column
@@ -116,7 +116,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBox7()
             ' Stores NewColumn for the selected TLab entry only. No panel depends on this flag.
-            Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Legend.TLab(V1).NewColumn)
+            Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Legend.TextLabels(V1).NewColumn)
             CheckBox7 = CType(chk, CheckBoxNC)
 
             'IDs for Legend Variable New Column
@@ -125,7 +125,7 @@ Partial Public NotInheritable Class RosePlotFrm
             ' one.
             V1 = _indexesC(CheckedListBox2().SelectedIndex + 1)
             chk = CheckBoxNC3()
-            Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Legend.VLab(V1).NewColumn)
+            Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Legend.ValueLabels2(V1).NewColumn)
             CheckBoxNC3 = CType(chk, CheckBoxNC)
 
             'IDs for Legend SubTitle New Column
@@ -134,7 +134,7 @@ Partial Public NotInheritable Class RosePlotFrm
             ' one.
             V1 = _indexesB(CheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot43()
-            Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Legend.SLab(V1).NewColumn)
+            Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Legend.SymbolLabels(V1).NewColumn)
             CheckBoxSlot43 = CType(chk, CheckBoxNC)
 
             'IDs for Legend Show Vertical Legend Label Spacing
@@ -144,7 +144,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
             chk = GetCheckBox104()
             pnl = Panel100
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GLab(V1).ShowVertSpace)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GroupLabels(V1).ShowVertSpace)
             Panel101 = CType(pnl, PanelNC)
             CheckBox105 = CType(chk, CheckBoxNC)
 
@@ -155,7 +155,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBox6()
             pnl = Panel11
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TLab(V1).ShowVertSpace)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TextLabels(V1).ShowVertSpace)
             Panel11 = CType(pnl, PanelNC)
             CheckBox6 = CType(chk, CheckBoxNC)
 
@@ -166,7 +166,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _indexesC(CheckedListBox2().SelectedIndex + 1)
             chk = CheckBoxNC2()
             pnl = PanelNC7()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.VLab(V1).ShowVertSpace)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.ValueLabels2(V1).ShowVertSpace)
             PanelNC7 = CType(pnl, PanelNC)
             CheckBoxNC2 = CType(chk, CheckBoxNC)
 
@@ -177,7 +177,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _indexesB(CheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot42()
             pnl = PanelSlot40
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.SLab(V1).ShowVertSpace)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.SymbolLabels(V1).ShowVertSpace)
             PanelSlot40 = CType(pnl, PanelNC)
             CheckBoxSlot42 = CType(chk, CheckBoxNC)
 
@@ -186,7 +186,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
             chk = GetCheckBox1()
             pnl = Panel2
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GLab(V1).CustomTitle)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GroupLabels(V1).CustomTitle)
             Panel2 = CType(pnl, PanelNC)
             CheckBox1 = CType(chk, CheckBoxNC)
 
@@ -196,7 +196,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V2 = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBox5()
             pnl = panel10
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TLab(V2).CustomTitle)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TextLabels(V2).CustomTitle)
             panel10 = CType(pnl, PanelNC)
             CheckBox5 = CType(chk, CheckBoxNC)
 
@@ -206,7 +206,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V3 = _indexesC(CheckedListBox2().SelectedIndex + 1)
             chk = CheckBoxNC1()
             pnl = PanelNC6()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.VLab(V3).CustomTitle)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.ValueLabels2(V3).CustomTitle)
             PanelNC6 = CType(pnl, PanelNC)
             CheckBoxNC1 = CType(chk, CheckBoxNC)
 
@@ -216,7 +216,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V4 = _indexesB(CheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot39()
             pnl = PanelSlot35
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.SLab(V4).CustomTitle)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.SymbolLabels(V4).CustomTitle)
             PanelSlot35 = CType(pnl, PanelNC)
             CheckBoxSlot39 = CType(chk, CheckBoxNC)
 
@@ -239,7 +239,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
             chk = GetCheckBox02()
             pnl = Panel07
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GLab(V1).CustomFont)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GroupLabels(V1).CustomFont)
             Panel07 = CType(pnl, PanelNC)
             CheckBox02 = CType(chk, CheckBoxNC)
 
@@ -248,7 +248,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
             chk = GetCheckBox01()
             pnl = Panel08
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GLab(V1).CustomLabel)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GroupLabels(V1).CustomLabel)
             Panel08 = CType(pnl, PanelNC)
             CheckBox01 = CType(chk, CheckBoxNC)
 
@@ -257,7 +257,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
             chk = GetCheckBox03()
             pnl = Panel06
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GLab(V1).CustomLayout)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GroupLabels(V1).CustomLayout)
             Panel06 = CType(pnl, PanelNC)
             CheckBox03 = CType(chk, CheckBoxNC)
 
@@ -266,7 +266,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
             chk = GetCheckBox62()
             pnl = Panel64
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GLab(V1).CustomSize)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.GroupLabels(V1).CustomSize)
             Panel65 = CType(pnl, PanelNC)
             CheckBox63 = CType(chk, CheckBoxNC)
 
@@ -277,7 +277,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot13()
             pnl = PanelSlot06
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TLab(V1).CustomFont)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TextLabels(V1).CustomFont)
             PanelSlot06 = CType(pnl, PanelNC)
             CheckBoxSlot13 = CType(chk, CheckBoxNC)
 
@@ -286,7 +286,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBox4()
             pnl = panel8
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TLab(V1).ShowByGroups)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TextLabels(V1).ShowByGroups)
             panel8 = CType(pnl, PanelNC)
             CheckBox4 = CType(chk, CheckBoxNC)
 
@@ -295,7 +295,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot12()
             pnl = PanelSlot04
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TLab(V1).CustomLayout)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TextLabels(V1).CustomLayout)
             PanelSlot04 = CType(pnl, PanelNC)
             CheckBoxSlot12 = CType(chk, CheckBoxNC)
 
@@ -304,7 +304,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot11()
             pnl = PanelSlot02
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TLab(V1).CustomWidth)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TextLabels(V1).CustomWidth)
             PanelSlot02 = CType(pnl, PanelNC)
             CheckBoxSlot11 = CType(chk, CheckBoxNC)
 
@@ -313,7 +313,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot10()
             pnl = Panel122
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TLab(V1).CustomLength)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.TextLabels(V1).CustomLength)
             Panel122 = CType(pnl, PanelNC)
             CheckBoxSlot10 = CType(chk, CheckBoxNC)
 
@@ -324,7 +324,7 @@ Partial Public NotInheritable Class RosePlotFrm
             j = _indexesC(CheckedListBox2().SelectedIndex + 1)
             chk = CheckBoxNC7()
             pnl = PanelNC11()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.VLab(j).CustomFont)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.ValueLabels2(j).CustomFont)
             PanelNC11 = CType(pnl, PanelNC)
             CheckBoxNC7 = CType(chk, CheckBoxNC)
 
@@ -333,7 +333,7 @@ Partial Public NotInheritable Class RosePlotFrm
             j = _indexesC(CheckedListBox2().SelectedIndex + 1)
             chk = CheckBoxNC6()
             pnl = PanelNC10()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.VLab(j).CustomLayout)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.ValueLabels2(j).CustomLayout)
             PanelNC10 = CType(pnl, PanelNC)
             CheckBoxNC6 = CType(chk, CheckBoxNC)
 
@@ -342,7 +342,7 @@ Partial Public NotInheritable Class RosePlotFrm
             j = _indexesC(CheckedListBox2().SelectedIndex + 1)
             chk = CheckBoxNC5()
             pnl = PanelNC9()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.VLab(j).CustomWidth)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.ValueLabels2(j).CustomWidth)
             PanelNC9 = CType(pnl, PanelNC)
             CheckBoxNC5 = CType(chk, CheckBoxNC)
 
@@ -351,7 +351,7 @@ Partial Public NotInheritable Class RosePlotFrm
             j = _indexesC(CheckedListBox2().SelectedIndex + 1)
             chk = CheckBoxNC4()
             pnl = PanelNC8()
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.VLab(j).CustomLength)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.ValueLabels2(j).CustomLength)
             PanelNC8 = CType(pnl, PanelNC)
             CheckBoxNC4 = CType(chk, CheckBoxNC)
 
@@ -361,7 +361,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _indexesB(CheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot55()
             pnl = PanelSlot51
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.SLab(V1).CustomFont)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.SymbolLabels(V1).CustomFont)
             PanelSlot51 = CType(pnl, PanelNC)
             CheckBoxNC8 = CType(chk, CheckBoxNC)
 
@@ -370,7 +370,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _indexesB(CheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot54()
             pnl = PanelSlot49
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.SLab(V1).CustomLayout)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.SymbolLabels(V1).CustomLayout)
             PanelSlot49 = CType(pnl, PanelNC)
             CheckBoxSlot54 = CType(chk, CheckBoxNC)
 
@@ -379,7 +379,7 @@ Partial Public NotInheritable Class RosePlotFrm
             V1 = _indexesB(CheckedListBox1().SelectedIndex + 1)
             chk = GetCheckBoxSlot47()
             pnl = PanelSlot44
-            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.SLab(V1).CustomSize)
+            Call PlotRenderer3.ToggleControlAndFlag(chk, pnl, _rosePlot.Legend.SymbolLabels(V1).CustomSize)
             PanelSlot44 = CType(pnl, PanelNC)
             CheckBoxSlot47 = CType(chk, CheckBoxNC)
 
@@ -465,7 +465,7 @@ Partial Public NotInheritable Class RosePlotFrm
             chk = MainCheckBox
             ' This stores YIntsOnly on Ex. The flag has no dependent panel, so only the stored
             ' value changes.
-            Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Ex.YIntsOnly)
+            Call PlotRenderer3.SetFlagFromCheckBox(chk, _rosePlot.Extents.YIntsOnly)
             MainCheckBox = CType(chk, CheckBoxNC)
 
             'IDs for ShowReferenceCircleCheckBox

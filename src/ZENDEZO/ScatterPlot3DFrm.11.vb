@@ -30,16 +30,16 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
             Case SplitButton22.Name : PlotRenderer3.RenderColorButton(Index, SplitButton22, Plot.Line45Fill.SolidColor)
             ' Walls and fill strips are indexed from 0, unlike the 1-based legend, line, comment
             ' and symbol arrays below.
-            Case SplitButton106.Name : PlotRenderer3.RenderColorButton(Index, SplitButton106, Plot.Wall(0).Fill.Fill.SolidColor)
-            Case SplitButton90.Name : PlotRenderer3.RenderColorButton(Index, SplitButton90, Plot.Wall(1).Fill.Fill.SolidColor)
-            Case SplitButton66.Name : PlotRenderer3.RenderColorButton(Index, SplitButton66, Plot.Wall(2).Fill.Fill.SolidColor)
-            Case SplitButton50.Name : PlotRenderer3.RenderColorButton(Index, SplitButton50, Plot.Wall(3).Fill.Fill.SolidColor)
-            Case SplitButton222.Name : PlotRenderer3.RenderColorButton(Index, SplitButton222, Plot.Wall(4).Fill.Fill.SolidColor)
-            Case SplitButton38.Name : PlotRenderer3.RenderColorButton(Index, SplitButton38, Plot.Wall(5).Fill.Fill.SolidColor)
+            Case SplitButton106.Name : PlotRenderer3.RenderColorButton(Index, SplitButton106, Plot.Wall(0).FillFormat.Fill.SolidColor)
+            Case SplitButton90.Name : PlotRenderer3.RenderColorButton(Index, SplitButton90, Plot.Wall(1).FillFormat.Fill.SolidColor)
+            Case SplitButton66.Name : PlotRenderer3.RenderColorButton(Index, SplitButton66, Plot.Wall(2).FillFormat.Fill.SolidColor)
+            Case SplitButton50.Name : PlotRenderer3.RenderColorButton(Index, SplitButton50, Plot.Wall(3).FillFormat.Fill.SolidColor)
+            Case SplitButton222.Name : PlotRenderer3.RenderColorButton(Index, SplitButton222, Plot.Wall(4).FillFormat.Fill.SolidColor)
+            Case SplitButton38.Name : PlotRenderer3.RenderColorButton(Index, SplitButton38, Plot.Wall(5).FillFormat.Fill.SolidColor)
             Case SplitButton662.Name : PlotRenderer3.RenderColorButton(Index, SplitButton662, Plot.CustomLightColor.SolidColor)
-            Case SplitButton78.Name : PlotRenderer3.RenderColorButton(Index, SplitButton78, Plot.FillStrip(0).Fill.Fill.SolidColor)
-            Case SplitButton100.Name : PlotRenderer3.RenderColorButton(Index, SplitButton100, Plot.FillStrip(1).Fill.Fill.SolidColor)
-            Case SplitButton92.Name : PlotRenderer3.RenderColorButton(Index, SplitButton92, Plot.FillStrip(2).Fill.Fill.SolidColor)
+            Case SplitButton78.Name : PlotRenderer3.RenderColorButton(Index, SplitButton78, Plot.FillStrip(0).FillFormat.Fill.SolidColor)
+            Case SplitButton100.Name : PlotRenderer3.RenderColorButton(Index, SplitButton100, Plot.FillStrip(1).FillFormat.Fill.SolidColor)
+            Case SplitButton92.Name : PlotRenderer3.RenderColorButton(Index, SplitButton92, Plot.FillStrip(2).FillFormat.Fill.SolidColor)
         End Select
         ' Runs even when the sender matches no case, so an unlisted button still redraws.
         RedrawChart(False)
@@ -54,16 +54,16 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
             Case SplitButton032.Name : ActiveItemId = 44 : PlotRenderer3.EditColor(SplitButton032, Plot.PlotData.BackgroundFill.SolidColor, CInt(_formType))
             Case SplitButton012.Name : ActiveItemId = 45 : PlotRenderer3.EditColor(SplitButton012, Plot.PlotData.InteriorFill.SolidColor, CInt(_formType))
             Case SplitButton22.Name : ActiveItemId = 50 : PlotRenderer3.EditColor(SplitButton22, Plot.Line45Fill.SolidColor, CInt(_formType))
-            Case SplitButton106.Name : ActiveItemId = 70 : PlotRenderer3.EditColor(SplitButton106, Plot.Wall(0).Fill.Fill.SolidColor, CInt(_formType))
-            Case SplitButton90.Name : ActiveItemId = 71 : PlotRenderer3.EditColor(SplitButton90, Plot.Wall(1).Fill.Fill.SolidColor, CInt(_formType))
-            Case SplitButton66.Name : ActiveItemId = 72 : PlotRenderer3.EditColor(SplitButton66, Plot.Wall(2).Fill.Fill.SolidColor, CInt(_formType))
-            Case SplitButton50.Name : ActiveItemId = 73 : PlotRenderer3.EditColor(SplitButton50, Plot.Wall(3).Fill.Fill.SolidColor, CInt(_formType))
-            Case SplitButton222.Name : ActiveItemId = 74 : PlotRenderer3.EditColor(SplitButton222, Plot.Wall(4).Fill.Fill.SolidColor, CInt(_formType))
-            Case SplitButton38.Name : ActiveItemId = 75 : PlotRenderer3.EditColor(SplitButton38, Plot.Wall(5).Fill.Fill.SolidColor, CInt(_formType))
+            Case SplitButton106.Name : ActiveItemId = 70 : PlotRenderer3.EditColor(SplitButton106, Plot.Wall(0).FillFormat.Fill.SolidColor, CInt(_formType))
+            Case SplitButton90.Name : ActiveItemId = 71 : PlotRenderer3.EditColor(SplitButton90, Plot.Wall(1).FillFormat.Fill.SolidColor, CInt(_formType))
+            Case SplitButton66.Name : ActiveItemId = 72 : PlotRenderer3.EditColor(SplitButton66, Plot.Wall(2).FillFormat.Fill.SolidColor, CInt(_formType))
+            Case SplitButton50.Name : ActiveItemId = 73 : PlotRenderer3.EditColor(SplitButton50, Plot.Wall(3).FillFormat.Fill.SolidColor, CInt(_formType))
+            Case SplitButton222.Name : ActiveItemId = 74 : PlotRenderer3.EditColor(SplitButton222, Plot.Wall(4).FillFormat.Fill.SolidColor, CInt(_formType))
+            Case SplitButton38.Name : ActiveItemId = 75 : PlotRenderer3.EditColor(SplitButton38, Plot.Wall(5).FillFormat.Fill.SolidColor, CInt(_formType))
             Case SplitButton662.Name : ActiveItemId = 76 : PlotRenderer3.EditColor(SplitButton662, Plot.CustomLightColor.SolidColor, CInt(_formType))
-            Case SplitButton78.Name : ActiveItemId = 77 : PlotRenderer3.EditColor(SplitButton78, Plot.FillStrip(0).Fill.Fill.SolidColor, CInt(_formType))
-            Case SplitButton100.Name : ActiveItemId = 78 : PlotRenderer3.EditColor(SplitButton100, Plot.FillStrip(1).Fill.Fill.SolidColor, CInt(_formType))
-            Case SplitButton92.Name : ActiveItemId = 79 : PlotRenderer3.EditColor(SplitButton92, Plot.FillStrip(2).Fill.Fill.SolidColor, CInt(_formType))
+            Case SplitButton78.Name : ActiveItemId = 77 : PlotRenderer3.EditColor(SplitButton78, Plot.FillStrip(0).FillFormat.Fill.SolidColor, CInt(_formType))
+            Case SplitButton100.Name : ActiveItemId = 78 : PlotRenderer3.EditColor(SplitButton100, Plot.FillStrip(1).FillFormat.Fill.SolidColor, CInt(_formType))
+            Case SplitButton92.Name : ActiveItemId = 79 : PlotRenderer3.EditColor(SplitButton92, Plot.FillStrip(2).FillFormat.Fill.SolidColor, CInt(_formType))
         End Select
         RedrawChart(False)
     End Sub
@@ -125,16 +125,16 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
         Dim Check As Boolean = CheckedListBoxNc4.GetItemChecked(CheckedListBoxNc4.SelectedIndex)
         ' Show is stored as 0 or 1. The settings panel is enabled only while the group is checked.
         If Check = False Then
-            Plot.Legend.GLab(GIndex).Show = 0
+            Plot.Legend.GroupLabels(GIndex).Show = 0
             PanelL.Enabled = False
         Else
-            Plot.Legend.GLab(GIndex).Show = 1
+            Plot.Legend.GroupLabels(GIndex).Show = 1
             PanelL.Enabled = True
         End If
         ' Setting Checked here can raise the check boxes' CheckedChanged handlers.
-        If Plot.Legend.GLab(GIndex).CustomFont = 0 Then CheckBox2.Checked = False Else CheckBox2.Checked = True
-        If Plot.Legend.GLab(GIndex).CustomLabel = 0 Then CheckBox1.Checked = False Else CheckBox1.Checked = True
-        TextBox10.Text = Plot.Legend.GLab(GIndex).TxT.Text
+        If Plot.Legend.GroupLabels(GIndex).CustomFont = 0 Then CheckBox2.Checked = False Else CheckBox2.Checked = True
+        If Plot.Legend.GroupLabels(GIndex).CustomLabel = 0 Then CheckBox1.Checked = False Else CheckBox1.Checked = True
+        TextBox10.Text = Plot.Legend.GroupLabels(GIndex).TxT.Text
     End Sub
     Private Sub OnLineItemChecked(sender As Object, e As EventArgs)
         Dim Index As Integer = CheckedListBoxNc5.SelectedIndex : Dim Check As Boolean = CheckedListBoxNc5.GetItemChecked(Index)
@@ -142,10 +142,10 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
         ' In a single-line If, every colon-separated statement belongs to its branch, so the flag
         ' and the panel state change together.
         If Check = False Then LS(Index + 1).Active = 0 : Panel2.Enabled = False Else LS(Index + 1).Active = 1 : Panel2.Enabled = True
-        TextBox4.Text = LS(Index + 1).X1
-        TextBox2.Text = LS(Index + 1).X2
-        TextBox3.Text = LS(Index + 1).Y1
-        TextBox1.Text = LS(Index + 1).Y2
+        TextBox4.Text = LS(Index + 1).X12
+        TextBox2.Text = LS(Index + 1).X22
+        TextBox3.Text = LS(Index + 1).Y12
+        TextBox1.Text = LS(Index + 1).Y22
         ' The list index is 0-based and the Line array is 1-based, hence Index + 1 throughout.
         PlotRenderer3.DrawLinePreview(0, SplitButton1, LS(Index + 1).Line)
     End Sub

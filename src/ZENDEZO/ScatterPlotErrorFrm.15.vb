@@ -72,7 +72,7 @@ Namespace ZENDEZO
 
       BindCheckBox(CheckBox113, PanelSlot10, _scatterPlot.Labs.Title1(2).Active)
       ' Plot subtype 30 uses a different item list for the two combos that take titleItems1.
-      If ScatterPlotIn.SPL.PlotSubType = 30 Then
+      If ScatterPlotIn.ScatterParms.PlotSubType = 30 Then
         titleItems1 = StringTable.ReadString(353229)
       Else
         titleItems1 = StringTable.ReadString(353839)
@@ -251,7 +251,7 @@ Namespace ZENDEZO
 
       ' Input type 4 hides the raw-data symbol controls. Only the other types bind those controls
       ' and the two centre-type combos, retag CheckBox01Alt and Check9, and relabel the headings.
-      If ScatterPlotIn.SPL.ProcDataInputType = 4 Then
+      If ScatterPlotIn.ScatterParms.ProcDataInputType = 4 Then
         Panel05Alt.Visible = False
         Check01.Visible = False
         Button012Alt.Visible = False
@@ -280,7 +280,7 @@ Namespace ZENDEZO
       BindComboBoxIndex(Combo01, StringTable.ReadString(355961), _scatterPlot.YErrBar.Direction)
       ' Input type 4 hides the Y detail combos and their labels. Only the other types bind them
       ' and apply the Y layout with ApplyErrorBarLayout(0).
-      If ScatterPlotIn.SPL.ProcDataInputType = 4 Then
+      If ScatterPlotIn.ScatterParms.ProcDataInputType = 4 Then
         Combo06.Visible = False
         Combo15.Visible = False
         Combo07.Visible = False
@@ -307,7 +307,7 @@ Namespace ZENDEZO
       BindButtonClick(Button34)
       BindComboBoxIndex(Combo9, StringTable.ReadString(355986), _scatterPlot.XErrBar.Direction)
       ' Same rule for the X error bars, which use index 1 for ApplyErrorBarLayout.
-      If ScatterPlotIn.SPL.ProcDataInputType = 4 Then
+      If ScatterPlotIn.ScatterParms.ProcDataInputType = 4 Then
         Combo03.Visible = False
         Combo16.Visible = False
         Combo04.Visible = False
@@ -333,7 +333,7 @@ Namespace ZENDEZO
       ' Because the next test is an ElseIf, at most one block is hidden here. Type 4 with both
       ' error inputs 0 hides only the Y block, and that case is finished below by hiding
       ' Panel012Alt.
-      If ScatterPlotIn.SPL.ProcDataInputType = 3 Or ScatterPlotIn.SPL.ProcDataInputType = 4 And ScatterPlotIn.SPL.YErrorInputType = 0 Then
+      If ScatterPlotIn.ScatterParms.ProcDataInputType = 3 Or ScatterPlotIn.ScatterParms.ProcDataInputType = 4 And ScatterPlotIn.ScatterParms.YErrorInputType = 0 Then
         Check2.Visible = False
         Panel022Alt.Visible = False
         Label082.Visible = False
@@ -346,7 +346,7 @@ Namespace ZENDEZO
         Check3.Top = Check2.Top
         Label092.Left = Label082.Left
         Combo09.Left = Combo08.Left
-      ElseIf ScatterPlotIn.SPL.ProcDataInputType = 2 Or ScatterPlotIn.SPL.ProcDataInputType = 4 And ScatterPlotIn.SPL.XErrorInputType = 0 Then
+      ElseIf ScatterPlotIn.ScatterParms.ProcDataInputType = 2 Or ScatterPlotIn.ScatterParms.ProcDataInputType = 4 And ScatterPlotIn.ScatterParms.XErrorInputType = 0 Then
         Check3.Visible = False
         Panel032Alt.Visible = False
         Label092.Visible = False
@@ -354,7 +354,7 @@ Namespace ZENDEZO
         Combo10.Visible = False
       End If
 
-      If ScatterPlotIn.SPL.ProcDataInputType = 4 Then
+      If ScatterPlotIn.ScatterParms.ProcDataInputType = 4 Then
         ' The vertical gap to close after the multiplier, type, level and percentile rows were
         ' hidden for type 4. For example, Label012 at Top 120 and Label062 at 90 gives shift 30,
         ' so every row below moves up 30 pixels.
@@ -379,7 +379,7 @@ Namespace ZENDEZO
         End If
         ' Both error inputs are 0, so neither error-bar block has anything to show and the whole
         ' panel is hidden.
-        If ScatterPlotIn.SPL.YErrorInputType = 0 And ScatterPlotIn.SPL.XErrorInputType = 0 Then
+        If ScatterPlotIn.ScatterParms.YErrorInputType = 0 And ScatterPlotIn.ScatterParms.XErrorInputType = 0 Then
           Panel012Alt.Visible = False
         End If
       End If
@@ -493,18 +493,18 @@ Namespace ZENDEZO
       BindCheckBox(ShowGridCheck, OptionsPanel, _scatterPlot.Legend.ShowFrame)
       BindCheckBox(ShowErrorBarsCheck, ButtonPanel, _scatterPlot.Legend.ShowFill)
       BindCheckBox(CheckBoxControl64, Panel1Ctl, Panel8, ErrorPanel, _scatterPlot.Legend.ShowGroups)
-      BindCheckBox(CheckBox1, _scatterPlot.Legend.GLab(1).NewColumn)
-      BindCheckBox(CheckBox4, _scatterPlot.Legend.TLab(1).NewColumn)
-      BindCheckBox(CheckBoxControl60, _scatterPlot.Legend.VLab(1).NewColumn)
-      BindCheckBox(CheckBoxControl62, _scatterPlot.Legend.SLab(1).NewColumn)
-      BindCheckBox(CheckBox5, Panel3, _scatterPlot.Legend.GLab(1).ShowVertSpace)
-      BindCheckBox(CheckBox6, Panel4, _scatterPlot.Legend.TLab(1).ShowVertSpace)
-      BindCheckBox(CheckBox7, Panel5, _scatterPlot.Legend.VLab(1).ShowVertSpace)
-      BindCheckBox(CheckBox8, Panel6, _scatterPlot.Legend.SLab(1).ShowVertSpace)
-      BindCheckBox(CheckBox9, Panel9, _scatterPlot.Legend.GLab(1).CustomTitle)
-      BindCheckBox(CheckBox103, Panel103, _scatterPlot.Legend.TLab(1).CustomTitle)
-      BindCheckBox(CheckBox112, Panel112, _scatterPlot.Legend.VLab(1).CustomTitle)
-      BindCheckBox(CheckBox012, Panel122, _scatterPlot.Legend.SLab(1).CustomTitle)
+      BindCheckBox(CheckBox1, _scatterPlot.Legend.GroupLabels(1).NewColumn)
+      BindCheckBox(CheckBox4, _scatterPlot.Legend.TextLabels(1).NewColumn)
+      BindCheckBox(CheckBoxControl60, _scatterPlot.Legend.ValueLabels2(1).NewColumn)
+      BindCheckBox(CheckBoxControl62, _scatterPlot.Legend.SymbolLabels(1).NewColumn)
+      BindCheckBox(CheckBox5, Panel3, _scatterPlot.Legend.GroupLabels(1).ShowVertSpace)
+      BindCheckBox(CheckBox6, Panel4, _scatterPlot.Legend.TextLabels(1).ShowVertSpace)
+      BindCheckBox(CheckBox7, Panel5, _scatterPlot.Legend.ValueLabels2(1).ShowVertSpace)
+      BindCheckBox(CheckBox8, Panel6, _scatterPlot.Legend.SymbolLabels(1).ShowVertSpace)
+      BindCheckBox(CheckBox9, Panel9, _scatterPlot.Legend.GroupLabels(1).CustomTitle)
+      BindCheckBox(CheckBox103, Panel103, _scatterPlot.Legend.TextLabels(1).CustomTitle)
+      BindCheckBox(CheckBox112, Panel112, _scatterPlot.Legend.ValueLabels2(1).CustomTitle)
+      BindCheckBox(CheckBox012, Panel122, _scatterPlot.Legend.SymbolLabels(1).CustomTitle)
 
       legendLabelItems = StringTable.ReadString(60160)
       BindComboBoxText(ComboBox052, legendLabelItems, _scatterPlot.Legend.Label.Text)
@@ -563,7 +563,7 @@ Namespace ZENDEZO
       vertSpacingItems = StringTable.ReadString(60730)
       ' The symbol display list has a separate variant for input type 4, matching the index
       ' remapping further down.
-      Select Case ScatterPlotIn.SPL.ProcDataInputType
+      Select Case ScatterPlotIn.ScatterParms.ProcDataInputType
         Case 4
           symDisplayItems = StringTable.ReadString(60753)
         Case Else
@@ -587,7 +587,7 @@ Namespace ZENDEZO
       ' Input type 4 rewrites the stored GLabSymDisplayType itself, not just the shown index. 3
       ' and 5 become 0, and 4 and 6 become 1. Values 0, 1 and 2 are left as they are and then used
       ' directly as the combo index.
-      If ScatterPlotIn.SPL.ProcDataInputType = 4 Then
+      If ScatterPlotIn.ScatterParms.ProcDataInputType = 4 Then
         Select Case _scatterPlot.Legend.GLabSymDisplayType
           Case 3, 5
             _scatterPlot.Legend.GLabSymDisplayType = 0
@@ -627,8 +627,8 @@ Namespace ZENDEZO
       BindComboBoxIndex(ComboBoxControl48, actualSizeItems, _scatterPlot.Legend.GLabUseActualSymSize)
       BindComboBoxIndex(ComboBoxControl76, squaresItems, _scatterPlot.Legend.SLabDisplayAsSquares)
       BindComboBoxIndex(ComboBoxControl80, actualSizeItems, _scatterPlot.Legend.SLabUseActualSymSize)
-      BindComboBoxIndex(ComboBoxControl100, labelOrderItems, _scatterPlot.Legend.TLab(1).LabelOrder)
-      BindTextBox(1, TextBoxControl102, _scatterPlot.Legend.TLab(1).CombiningText)
+      BindComboBoxIndex(ComboBoxControl100, labelOrderItems, _scatterPlot.Legend.TextLabels(1).LabelOrder)
+      BindTextBox(1, TextBoxControl102, _scatterPlot.Legend.TextLabels(1).CombiningText)
       BindComboBoxIndex(ComboBoxControl106, numColumnsItems, _scatterPlot.Legend.NumColumns)
       BindComboBoxIndex(ComboBox1, entryDirectionItems, _scatterPlot.Legend.EntryDirection)
 
@@ -653,7 +653,7 @@ Namespace ZENDEZO
       BindComboBoxIndex(ComboBox1Alt, groupColorItems, _scatterPlot.Legend.GLabColorSource)
       BindComboBoxIndex(ComboBox32, colorSourceItems, _scatterPlot.Legend.TLabColorSource)
       BindComboBoxIndex(ComboBox2Alt, widthSourceItems, _scatterPlot.Legend.TLabWidthSource)
-      BindComboBoxIndex(ComboBoxControl94, showSymbolsItems, _scatterPlot.Legend.TLab(1).ShowSymbols)
+      BindComboBoxIndex(ComboBoxControl94, showSymbolsItems, _scatterPlot.Legend.TextLabels(1).ShowSymbols)
       BindComboBoxIndex(ComboBox52, colorSourceItems, _scatterPlot.Legend.VLabColorSource)
       BindComboBoxIndex(ComboBoxNcSlot2, StringTable.ReadString(61481), _scatterPlot.Legend.VLabWidthSource)
       BindComboBoxIndex(ComboBoxNcSlot1, sizeColorItems, _scatterPlot.Legend.SLabColorSource)
@@ -672,28 +672,28 @@ Namespace ZENDEZO
         PanelNcSlot9.Enabled = True
       End If
 
-      BindSpinBox(SpinBox1, _scatterPlot.Legend.GLab(1).VerticalSpace)
-      BindSpinBox(SpinBox2, _scatterPlot.Legend.TLab(1).VerticalSpace)
-      BindSpinBox(SpinBox3, _scatterPlot.Legend.VLab(1).VerticalSpace)
-      BindSpinBox(SpinBox4, _scatterPlot.Legend.SLab(1).VerticalSpace)
-      BindSpinBox(SpinBox1Alt, _scatterPlot.Legend.GLab(0).SymbolSize)
-      BindSpinBox(SpinBoxThree, _scatterPlot.Legend.GLab(1).SymbolSize)
-      BindSpinBox(SpinBoxControl88, _scatterPlot.Legend.SLab(0).SymbolSize)
-      BindSpinBox(SpinBoxControl70, _scatterPlot.Legend.SLab(1).SymbolSize)
-      BindSpinBox(SpinBox5Alt, _scatterPlot.Legend.TLab(0).Width)
-      BindSpinBox(SpinBox2Alt, _scatterPlot.Legend.TLab(1).Width)
-      BindSpinBox(SpinBox4Alt, _scatterPlot.Legend.TLab(0).Length)
-      BindSpinBox(SpinBox3Alt, _scatterPlot.Legend.TLab(1).Length)
-      BindSpinBox(SpinBoxNcSlot3, _scatterPlot.Legend.VLab(0).Width)
-      BindSpinBox(SpinBoxNcSlot4, _scatterPlot.Legend.VLab(0).Length)
-      BindSpinBox(SpinBoxNcSlot2, _scatterPlot.Legend.VLab(1).Width)
-      BindSpinBox(SpinBoxNcSlot1, _scatterPlot.Legend.VLab(1).Length)
+      BindSpinBox(SpinBox1, _scatterPlot.Legend.GroupLabels(1).VerticalSpace)
+      BindSpinBox(SpinBox2, _scatterPlot.Legend.TextLabels(1).VerticalSpace)
+      BindSpinBox(SpinBox3, _scatterPlot.Legend.ValueLabels2(1).VerticalSpace)
+      BindSpinBox(SpinBox4, _scatterPlot.Legend.SymbolLabels(1).VerticalSpace)
+      BindSpinBox(SpinBox1Alt, _scatterPlot.Legend.GroupLabels(0).SymbolSize)
+      BindSpinBox(SpinBoxThree, _scatterPlot.Legend.GroupLabels(1).SymbolSize)
+      BindSpinBox(SpinBoxControl88, _scatterPlot.Legend.SymbolLabels(0).SymbolSize)
+      BindSpinBox(SpinBoxControl70, _scatterPlot.Legend.SymbolLabels(1).SymbolSize)
+      BindSpinBox(SpinBox5Alt, _scatterPlot.Legend.TextLabels(0).Width)
+      BindSpinBox(SpinBox2Alt, _scatterPlot.Legend.TextLabels(1).Width)
+      BindSpinBox(SpinBox4Alt, _scatterPlot.Legend.TextLabels(0).Length)
+      BindSpinBox(SpinBox3Alt, _scatterPlot.Legend.TextLabels(1).Length)
+      BindSpinBox(SpinBoxNcSlot3, _scatterPlot.Legend.ValueLabels2(0).Width)
+      BindSpinBox(SpinBoxNcSlot4, _scatterPlot.Legend.ValueLabels2(0).Length)
+      BindSpinBox(SpinBoxNcSlot2, _scatterPlot.Legend.ValueLabels2(1).Width)
+      BindSpinBox(SpinBoxNcSlot1, _scatterPlot.Legend.ValueLabels2(1).Length)
 
-      BindTextBox(1, TextBox1, _scatterPlot.Legend.GLab(1).Title.Text)
-      BindTextBox(1, TextBox2, _scatterPlot.Legend.TLab(1).Title.Text)
-      BindTextBox(1, TextBox3, _scatterPlot.Legend.VLab(1).Title.Text)
-      BindTextBox(1, TextBox01, _scatterPlot.Legend.SLab(1).Title.Text)
-      BindTextBox(1, TextBox10, _scatterPlot.Legend.GLab(1).TxT.Text)
+      BindTextBox(1, TextBox1, _scatterPlot.Legend.GroupLabels(1).Title.Text)
+      BindTextBox(1, TextBox2, _scatterPlot.Legend.TextLabels(1).Title.Text)
+      BindTextBox(1, TextBox3, _scatterPlot.Legend.ValueLabels2(1).Title.Text)
+      BindTextBox(1, TextBox01, _scatterPlot.Legend.SymbolLabels(1).Title.Text)
+      BindTextBox(1, TextBox10, _scatterPlot.Legend.GroupLabels(1).TxT.Text)
       ' Same rule: neither On nor Off leaves combineItems empty. Note that On and Off pick the
       ' lists in the opposite order from labelOrderItems.
       combineItems = ""
@@ -703,26 +703,26 @@ Namespace ZENDEZO
         Case GlobalSettings.GlobalSettingsRecord.Off
           combineItems = StringTable.ReadString(61786)
       End Select
-      BindComboBoxText(ComboBox4, combineItems, _scatterPlot.Legend.TLab(1).TxT.Text)
-      BindTextBox(1, TextBoxNcSlot1, _scatterPlot.Legend.VLab(1).TxT.Text)
-      BindTextBox(1, TextBoxNcSlot2, _scatterPlot.Legend.SLab(1).TxT.Text)
+      BindComboBoxText(ComboBox4, combineItems, _scatterPlot.Legend.TextLabels(1).TxT.Text)
+      BindTextBox(1, TextBoxNcSlot1, _scatterPlot.Legend.ValueLabels2(1).TxT.Text)
+      BindTextBox(1, TextBoxNcSlot2, _scatterPlot.Legend.SymbolLabels(1).TxT.Text)
 
-      BindCheckBox(CheckBox22Alt, Panel10Alt, _scatterPlot.Legend.GLab(1).CustomFont)
-      BindCheckBox(CheckBox1Ctl, Panel11Alt, _scatterPlot.Legend.GLab(1).CustomLabel)
-      BindCheckBox(CheckBox32Alt, Panel9Alt, _scatterPlot.Legend.GLab(1).CustomLayout)
-      BindCheckBox(CheckBoxControl56, PanelControl58, _scatterPlot.Legend.GLab(1).CustomSize)
-      BindCheckBox(CheckBoxNcSlot7, PanelControl98, _scatterPlot.Legend.TLab(1).ShowByGroups)
-      BindCheckBox(CheckBox5Alt, Panel15Alt, _scatterPlot.Legend.TLab(1).CustomFont)
-      BindCheckBox(CheckBox4Alt, Panel14Alt, _scatterPlot.Legend.TLab(1).CustomLayout)
-      BindCheckBox(CheckBox7Alt, Panel132, _scatterPlot.Legend.TLab(1).CustomWidth)
-      BindCheckBox(CheckBox6Alt, Panel122Alt, _scatterPlot.Legend.TLab(1).CustomLength)
-      BindCheckBox(CheckBoxNcSlot4, PanelNcSlot7, _scatterPlot.Legend.VLab(1).CustomFont)
-      BindCheckBox(CheckBoxNcSlot3, PanelNcSlot6, _scatterPlot.Legend.VLab(1).CustomLayout)
-      BindCheckBox(CheckBoxNcSlot2, PanelNcSlot5, _scatterPlot.Legend.VLab(1).CustomWidth)
-      BindCheckBox(CheckBoxNcSlot1, PanelNcSlot4, _scatterPlot.Legend.VLab(1).CustomLength)
-      BindCheckBox(CheckBoxNcSlot6, PanelNcSlot13, _scatterPlot.Legend.SLab(1).CustomFont)
-      BindCheckBox(CheckBoxNcSlot5, PanelNcSlot12, _scatterPlot.Legend.SLab(1).CustomLayout)
-      BindCheckBox(CheckBoxControl74, PanelControl68, _scatterPlot.Legend.SLab(1).CustomSize)
+      BindCheckBox(CheckBox22Alt, Panel10Alt, _scatterPlot.Legend.GroupLabels(1).CustomFont)
+      BindCheckBox(CheckBox1Ctl, Panel11Alt, _scatterPlot.Legend.GroupLabels(1).CustomLabel)
+      BindCheckBox(CheckBox32Alt, Panel9Alt, _scatterPlot.Legend.GroupLabels(1).CustomLayout)
+      BindCheckBox(CheckBoxControl56, PanelControl58, _scatterPlot.Legend.GroupLabels(1).CustomSize)
+      BindCheckBox(CheckBoxNcSlot7, PanelControl98, _scatterPlot.Legend.TextLabels(1).ShowByGroups)
+      BindCheckBox(CheckBox5Alt, Panel15Alt, _scatterPlot.Legend.TextLabels(1).CustomFont)
+      BindCheckBox(CheckBox4Alt, Panel14Alt, _scatterPlot.Legend.TextLabels(1).CustomLayout)
+      BindCheckBox(CheckBox7Alt, Panel132, _scatterPlot.Legend.TextLabels(1).CustomWidth)
+      BindCheckBox(CheckBox6Alt, Panel122Alt, _scatterPlot.Legend.TextLabels(1).CustomLength)
+      BindCheckBox(CheckBoxNcSlot4, PanelNcSlot7, _scatterPlot.Legend.ValueLabels2(1).CustomFont)
+      BindCheckBox(CheckBoxNcSlot3, PanelNcSlot6, _scatterPlot.Legend.ValueLabels2(1).CustomLayout)
+      BindCheckBox(CheckBoxNcSlot2, PanelNcSlot5, _scatterPlot.Legend.ValueLabels2(1).CustomWidth)
+      BindCheckBox(CheckBoxNcSlot1, PanelNcSlot4, _scatterPlot.Legend.ValueLabels2(1).CustomLength)
+      BindCheckBox(CheckBoxNcSlot6, PanelNcSlot13, _scatterPlot.Legend.SymbolLabels(1).CustomFont)
+      BindCheckBox(CheckBoxNcSlot5, PanelNcSlot12, _scatterPlot.Legend.SymbolLabels(1).CustomLayout)
+      BindCheckBox(CheckBoxControl74, PanelControl68, _scatterPlot.Legend.SymbolLabels(1).CustomSize)
 
       BindSpinBox(SpinBoxControl42, _scatterPlot.Legend.MarginInside(0))
       BindSpinBox(SpinBoxControl40, _scatterPlot.Legend.MarginInside(1))

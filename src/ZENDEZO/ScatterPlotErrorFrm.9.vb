@@ -123,43 +123,43 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                 Case SpinBoxControl88.Name
                     ' Entry 0 has its own spin box. Selected entries are reached through
                     ' _sLabIndexes by list position plus one.
-                    _scatterPlot.Legend.SLab(0).SymbolSize = CInt(SpinBoxControl88.Value)
+                    _scatterPlot.Legend.SymbolLabels(0).SymbolSize = CInt(SpinBoxControl88.Value)
                 Case GetSpinBoxControl70().Name
-                    _scatterPlot.Legend.SLab(_sLabIndexes(CheckedList2.SelectedIndex + 1)).SymbolSize = CInt(GetSpinBoxControl70().Value)
+                    _scatterPlot.Legend.SymbolLabels(_sLabIndexes(CheckedList2.SelectedIndex + 1)).SymbolSize = CInt(GetSpinBoxControl70().Value)
                 Case SpinBox1.Name
-                    _scatterPlot.Legend.GLab(0).SymbolSize = CInt(SpinBox1.Value)
+                    _scatterPlot.Legend.GroupLabels(0).SymbolSize = CInt(SpinBox1.Value)
                 Case SpinBoxThree.Name
                     ' The list position maps to a group through GroupOrder, so the edited GLab
                     ' follows the legend order, not the list order.
                     Temp1 = _scatterPlot.Legend.GroupOrder(CheckedList4.SelectedIndex + 1)
-                    _scatterPlot.Legend.GLab(Temp1).SymbolSize = CInt(SpinBoxThree.Value)
+                    _scatterPlot.Legend.GroupLabels(Temp1).SymbolSize = CInt(SpinBoxThree.Value)
                 Case SpinBox1.Name
                     Temp2 = _scatterPlot.Legend.GroupOrder(CheckedList4.SelectedIndex + 1)
-                    _scatterPlot.Legend.GLab(Temp2).VerticalSpace = CInt(SpinBox1.Value)
+                    _scatterPlot.Legend.GroupLabels(Temp2).VerticalSpace = CInt(SpinBox1.Value)
                 Case SpinBox2.Name
                     ' TLab entries are looked up through _groupIndexes, and VLab and SLab through
                     ' their own index maps. Each map is read at position plus one.
-                    _scatterPlot.Legend.TLab(_groupIndexes(CheckedList1.SelectedIndex + 1)).VerticalSpace = CInt(SpinBox2.Value)
+                    _scatterPlot.Legend.TextLabels(_groupIndexes(CheckedList1.SelectedIndex + 1)).VerticalSpace = CInt(SpinBox2.Value)
                 Case SpinBox3.Name
-                    _scatterPlot.Legend.VLab(_vLabIndexes(CheckedList3.SelectedIndex + 1)).VerticalSpace = CInt(SpinBox3.Value)
+                    _scatterPlot.Legend.ValueLabels2(_vLabIndexes(CheckedList3.SelectedIndex + 1)).VerticalSpace = CInt(SpinBox3.Value)
                 Case SpinBox4.Name
-                    _scatterPlot.Legend.SLab(_sLabIndexes(CheckedList2.SelectedIndex + 1)).VerticalSpace = CInt(SpinBox4.Value)
+                    _scatterPlot.Legend.SymbolLabels(_sLabIndexes(CheckedList2.SelectedIndex + 1)).VerticalSpace = CInt(SpinBox4.Value)
                 Case SpinBox5.Name
-                    _scatterPlot.Legend.TLab(0).Width = CInt(SpinBox5.Value)
+                    _scatterPlot.Legend.TextLabels(0).Width = CInt(SpinBox5.Value)
                 Case SpinBox2.Name
-                    _scatterPlot.Legend.TLab(_groupIndexes(CheckedList1.SelectedIndex + 1)).Width = CInt(SpinBox2.Value)
+                    _scatterPlot.Legend.TextLabels(_groupIndexes(CheckedList1.SelectedIndex + 1)).Width = CInt(SpinBox2.Value)
                 Case SpinBox4.Name
-                    _scatterPlot.Legend.TLab(0).Length = CInt(SpinBox4.Value)
+                    _scatterPlot.Legend.TextLabels(0).Length = CInt(SpinBox4.Value)
                 Case SpinBox3.Name
-                    _scatterPlot.Legend.TLab(_groupIndexes(CheckedList1.SelectedIndex + 1)).Length = CInt(SpinBox3.Value)
+                    _scatterPlot.Legend.TextLabels(_groupIndexes(CheckedList1.SelectedIndex + 1)).Length = CInt(SpinBox3.Value)
                 Case SpinBoxNcSlot3.Name
-                    _scatterPlot.Legend.VLab(0).Width = CInt(SpinBoxNcSlot3.Value)
+                    _scatterPlot.Legend.ValueLabels2(0).Width = CInt(SpinBoxNcSlot3.Value)
                 Case SpinBoxNcSlot2.Name
-                    _scatterPlot.Legend.VLab(_vLabIndexes(CheckedList3.SelectedIndex + 1)).Width = CInt(SpinBoxNcSlot2.Value)
+                    _scatterPlot.Legend.ValueLabels2(_vLabIndexes(CheckedList3.SelectedIndex + 1)).Width = CInt(SpinBoxNcSlot2.Value)
                 Case SpinBoxNcSlot4.Name
-                    _scatterPlot.Legend.VLab(0).Length = CInt(SpinBoxNcSlot4.Value)
+                    _scatterPlot.Legend.ValueLabels2(0).Length = CInt(SpinBoxNcSlot4.Value)
                 Case SpinBoxNcSlot1.Name
-                    _scatterPlot.Legend.VLab(_vLabIndexes(CheckedList3.SelectedIndex + 1)).Length = CInt(SpinBoxNcSlot1.Value)
+                    _scatterPlot.Legend.ValueLabels2(_vLabIndexes(CheckedList3.SelectedIndex + 1)).Length = CInt(SpinBoxNcSlot1.Value)
                 Case SpinBoxNc1.Name
                     ' Margin slots do not follow control numbering: Nc7 sets 0, Nc5 sets 1, Nc1
                     ' sets 2 and Nc3 sets 3. Keep this mapping when moving controls.

@@ -104,46 +104,46 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 _scatterPlot.Legend.ShiftH = CInt(YMaxSpinBox.Value)
 
             Case SpinBox12.Name
-                _scatterPlot.Legend.SLab(0).SymbolSize = CInt(SpinBox12.Value)
+                _scatterPlot.Legend.SymbolLabels(0).SymbolSize = CInt(SpinBox12.Value)
             Case SpinBox11.Name
                 ' The list position plus one is mapped through _sLabIndexes to the SLab slot.
                 ' SLab(0) is written only by its own box above. A stale index array here writes to
                 ' the wrong entry or throws IndexOutOfRangeException.
-                _scatterPlot.Legend.SLab(_sLabIndexes(XVariableListBox.SelectedIndex + 1)).SymbolSize = CInt(SpinBox11.Value)
+                _scatterPlot.Legend.SymbolLabels(_sLabIndexes(XVariableListBox.SelectedIndex + 1)).SymbolSize = CInt(SpinBox11.Value)
             Case SpinBox7.Name
-                _scatterPlot.Legend.GLab(0).SymbolSize = CInt(SpinBox7.Value)
+                _scatterPlot.Legend.GroupLabels(0).SymbolSize = CInt(SpinBox7.Value)
             Case GroupSymbolSizeSpinBox.Name
                 ' GroupOrder converts the list position to the GLab index, so the edit lands on
                 ' the group shown at that place in the list rather than on the group with that raw
                 ' number.
                 Dim qj As Integer = _scatterPlot.Legend.GroupOrder(GroupVariableListBox.SelectedIndex + 1)
-                _scatterPlot.Legend.GLab(qj).SymbolSize = CInt(GroupSymbolSizeSpinBox.Value)
+                _scatterPlot.Legend.GroupLabels(qj).SymbolSize = CInt(GroupSymbolSizeSpinBox.Value)
             Case MarkerSizeSpinBox.Name
                 Dim qj As Integer = _scatterPlot.Legend.GroupOrder(GroupVariableListBox.SelectedIndex + 1)
-                _scatterPlot.Legend.GLab(qj).VerticalSpace = CInt(MarkerSizeSpinBox.Value)
+                _scatterPlot.Legend.GroupLabels(qj).VerticalSpace = CInt(MarkerSizeSpinBox.Value)
             Case DecimalPlacesSpinBox.Name
-                _scatterPlot.Legend.TLab(_groupIndexes(VariableListBox.SelectedIndex + 1)).VerticalSpace = CInt(DecimalPlacesSpinBox.Value)
+                _scatterPlot.Legend.TextLabels(_groupIndexes(VariableListBox.SelectedIndex + 1)).VerticalSpace = CInt(DecimalPlacesSpinBox.Value)
             Case ConfidenceLevelSpinBox.Name
-                _scatterPlot.Legend.VLab(_vLabIndexes(YVariableListBox.SelectedIndex + 1)).VerticalSpace = CInt(ConfidenceLevelSpinBox.Value)
+                _scatterPlot.Legend.ValueLabels2(_vLabIndexes(YVariableListBox.SelectedIndex + 1)).VerticalSpace = CInt(ConfidenceLevelSpinBox.Value)
             Case XMinSpinBox2.Name
-                _scatterPlot.Legend.SLab(_sLabIndexes(XVariableListBox.SelectedIndex + 1)).VerticalSpace = CInt(XMinSpinBox2.Value)
+                _scatterPlot.Legend.SymbolLabels(_sLabIndexes(XVariableListBox.SelectedIndex + 1)).VerticalSpace = CInt(XMinSpinBox2.Value)
 
             Case SpinBox35.Name
-                _scatterPlot.Legend.TLab(0).Width = CInt(SpinBox35.Value)
+                _scatterPlot.Legend.TextLabels(0).Width = CInt(SpinBox35.Value)
             Case SpinBox27.Name
-                _scatterPlot.Legend.TLab(_groupIndexes(VariableListBox.SelectedIndex + 1)).Width = CInt(SpinBox27.Value)
+                _scatterPlot.Legend.TextLabels(_groupIndexes(VariableListBox.SelectedIndex + 1)).Width = CInt(SpinBox27.Value)
             Case SpinBox33.Name
-                _scatterPlot.Legend.TLab(0).Length = CInt(SpinBox33.Value)
+                _scatterPlot.Legend.TextLabels(0).Length = CInt(SpinBox33.Value)
             Case SpinBox30.Name
-                _scatterPlot.Legend.TLab(_groupIndexes(VariableListBox.SelectedIndex + 1)).Length = CInt(SpinBox30.Value)
+                _scatterPlot.Legend.TextLabels(_groupIndexes(VariableListBox.SelectedIndex + 1)).Length = CInt(SpinBox30.Value)
             Case SpinBoxNC54.Name
-                _scatterPlot.Legend.VLab(0).Width = CInt(SpinBoxNC54.Value)
+                _scatterPlot.Legend.ValueLabels2(0).Width = CInt(SpinBoxNC54.Value)
             Case SpinBoxNC28.Name
-                _scatterPlot.Legend.VLab(_vLabIndexes(YVariableListBox.SelectedIndex + 1)).Width = CInt(SpinBoxNC28.Value)
+                _scatterPlot.Legend.ValueLabels2(_vLabIndexes(YVariableListBox.SelectedIndex + 1)).Width = CInt(SpinBoxNC28.Value)
             Case SpinBoxNC58.Name
-                _scatterPlot.Legend.VLab(0).Length = CInt(SpinBoxNC58.Value)
+                _scatterPlot.Legend.ValueLabels2(0).Length = CInt(SpinBoxNC58.Value)
             Case SpinBoxNC24.Name
-                _scatterPlot.Legend.VLab(_vLabIndexes(YVariableListBox.SelectedIndex + 1)).Length = CInt(SpinBoxNC24.Value)
+                _scatterPlot.Legend.ValueLabels2(_vLabIndexes(YVariableListBox.SelectedIndex + 1)).Length = CInt(SpinBoxNC24.Value)
 
             Case SpinBoxSlot42.Name
                 _scatterPlot.PD.Margin(2) = CInt(SpinBoxSlot42.Value)

@@ -145,10 +145,10 @@ Namespace ZENDEZO
 					' _groupIndexes is offset by one from the list. With no list selection,
 					' SelectedIndex is -1 and element 0 is read.
 					LegendGroup = _groupIndexes(VariableListBox.SelectedIndex + 1)
-					_scatterPlot.Legend.TLab(LegendGroup).ShowSymbols = ComboBox6.SelectedIndex
+					_scatterPlot.Legend.TextLabels(LegendGroup).ShowSymbols = ComboBox6.SelectedIndex
 				ElseIf nm = ComboBox7.Name Then
 					i = _groupIndexes(VariableListBox.SelectedIndex + 1)
-					_scatterPlot.Legend.TLab(i).LabelOrder = ComboBox7.SelectedIndex
+					_scatterPlot.Legend.TextLabels(i).LabelOrder = ComboBox7.SelectedIndex
 				ElseIf nm = XAxisComboBox.Name Then
 					_scatterPlot.Legend.EntryDirection = XAxisComboBox.SelectedIndex
 				ElseIf nm = ComboBox8.Name Then

@@ -38,22 +38,22 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         ElseIf CurButton = btnXZWallEdge.Name Then               'Wall Line Color drop down
             ' The six walls follow this order: 0 to 2 are the front XZ, YZ and XY edges, and 3 to
             ' 5 are the rear XZ, YZ and XY edges. The same order is used in ColorButtonClick.
-            PlotRenderer3.RenderColorButton(StylePos, btnXZWallEdge, SurfacePlot.Wall(0).Line.Fill.SolidColor)
+            PlotRenderer3.RenderColorButton(StylePos, btnXZWallEdge, SurfacePlot.Wall(0).FillFormat.Fill.SolidColor)
 
         ElseIf CurButton = btnYZWallEdge.Name Then               'Wall Line Color drop down
-            PlotRenderer3.RenderColorButton(StylePos, btnYZWallEdge, SurfacePlot.Wall(1).Line.Fill.SolidColor)
+            PlotRenderer3.RenderColorButton(StylePos, btnYZWallEdge, SurfacePlot.Wall(1).FillFormat.Fill.SolidColor)
 
         ElseIf CurButton = btnXYWallEdge.Name Then               'Wall Line Color drop down
-            PlotRenderer3.RenderColorButton(StylePos, btnXYWallEdge, SurfacePlot.Wall(2).Line.Fill.SolidColor)
+            PlotRenderer3.RenderColorButton(StylePos, btnXYWallEdge, SurfacePlot.Wall(2).FillFormat.Fill.SolidColor)
 
         ElseIf CurButton = btnRearXZWall.Name Then               'Wall Line Color drop down
-            PlotRenderer3.RenderColorButton(StylePos, btnRearXZWall, SurfacePlot.Wall(3).Line.Fill.SolidColor)
+            PlotRenderer3.RenderColorButton(StylePos, btnRearXZWall, SurfacePlot.Wall(3).FillFormat.Fill.SolidColor)
 
         ElseIf CurButton = btnRearYZWall.Name Then               'Wall Line Color drop down
-            PlotRenderer3.RenderColorButton(StylePos, btnRearYZWall, SurfacePlot.Wall(4).Line.Fill.SolidColor)
+            PlotRenderer3.RenderColorButton(StylePos, btnRearYZWall, SurfacePlot.Wall(4).FillFormat.Fill.SolidColor)
 
         ElseIf CurButton = btnRearXYWall.Name Then               'Wall Line Color drop down
-            PlotRenderer3.RenderColorButton(StylePos, btnRearXYWall, SurfacePlot.Wall(5).Line.Fill.SolidColor)
+            PlotRenderer3.RenderColorButton(StylePos, btnRearXYWall, SurfacePlot.Wall(5).FillFormat.Fill.SolidColor)
 
         ElseIf CurButton = btnSymbolLightColor.Name Then         'Symbol Edge, Light Symbol
             PlotRenderer3.RenderColorButton(StylePos, btnSymbolLightColor, SurfacePlot.CustomLightColor.SolidColor)
@@ -61,13 +61,13 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         ElseIf CurButton = btnSymbolColor.Name Then              'Symbol Edge, Mixed Symbol
             ' FillStrip 0, 1 and 2 hold the mixed, dark and border symbol edges. The same mapping
             ' is used in ColorButtonClick.
-            PlotRenderer3.RenderColorButton(StylePos, btnSymbolColor, SurfacePlot.FillStrip(0).Line.Fill.SolidColor)
+            PlotRenderer3.RenderColorButton(StylePos, btnSymbolColor, SurfacePlot.FillStrip(0).FillFormat.Fill.SolidColor)
 
         ElseIf CurButton = btnSymbolDarkColor.Name Then          'Symbol Edge, Dark Symbol
-            PlotRenderer3.RenderColorButton(StylePos, btnSymbolDarkColor, SurfacePlot.FillStrip(1).Line.Fill.SolidColor)
+            PlotRenderer3.RenderColorButton(StylePos, btnSymbolDarkColor, SurfacePlot.FillStrip(1).FillFormat.Fill.SolidColor)
 
         ElseIf CurButton = btnSymbolBorderColor.Name Then        'Symbol Edge, Border Color
-            PlotRenderer3.RenderColorButton(StylePos, btnSymbolBorderColor, SurfacePlot.FillStrip(2).Line.Fill.SolidColor)
+            PlotRenderer3.RenderColorButton(StylePos, btnSymbolBorderColor, SurfacePlot.FillStrip(2).FillFormat.Fill.SolidColor)
 
         End If
 
@@ -104,27 +104,27 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 
         ElseIf CurButton = btnXZWallEdge.Name Then               'Wall Line Color drop down
             CurrentItemId = 70
-            PlotRenderer3.EditColor(btnXZWallEdge, SurfacePlot.Wall(0).Line.Fill.SolidColor, FormType)
+            PlotRenderer3.EditColor(btnXZWallEdge, SurfacePlot.Wall(0).FillFormat.Fill.SolidColor, FormType)
 
         ElseIf CurButton = btnYZWallEdge.Name Then               'Wall Line Color drop down
             CurrentItemId = 71
-            PlotRenderer3.EditColor(btnYZWallEdge, SurfacePlot.Wall(1).Line.Fill.SolidColor, FormType)
+            PlotRenderer3.EditColor(btnYZWallEdge, SurfacePlot.Wall(1).FillFormat.Fill.SolidColor, FormType)
 
         ElseIf CurButton = btnXYWallEdge.Name Then               'Wall Line Color drop down
             CurrentItemId = 72
-            PlotRenderer3.EditColor(btnXYWallEdge, SurfacePlot.Wall(2).Line.Fill.SolidColor, FormType)
+            PlotRenderer3.EditColor(btnXYWallEdge, SurfacePlot.Wall(2).FillFormat.Fill.SolidColor, FormType)
 
         ElseIf CurButton = btnRearXZWall.Name Then               'Wall Line Color drop down
             CurrentItemId = 73
-            PlotRenderer3.EditColor(btnRearXZWall, SurfacePlot.Wall(3).Line.Fill.SolidColor, FormType)
+            PlotRenderer3.EditColor(btnRearXZWall, SurfacePlot.Wall(3).FillFormat.Fill.SolidColor, FormType)
 
         ElseIf CurButton = btnRearYZWall.Name Then               'Wall Line Color drop down
             CurrentItemId = 74
-            PlotRenderer3.EditColor(btnRearYZWall, SurfacePlot.Wall(4).Line.Fill.SolidColor, FormType)
+            PlotRenderer3.EditColor(btnRearYZWall, SurfacePlot.Wall(4).FillFormat.Fill.SolidColor, FormType)
 
         ElseIf CurButton = btnRearXYWall.Name Then               'Wall Line Color drop down
             CurrentItemId = 75
-            PlotRenderer3.EditColor(btnRearXYWall, SurfacePlot.Wall(5).Line.Fill.SolidColor, FormType)
+            PlotRenderer3.EditColor(btnRearXYWall, SurfacePlot.Wall(5).FillFormat.Fill.SolidColor, FormType)
 
         ElseIf CurButton = btnSymbolLightColor.Name Then         'Symbol Edge, Light Symbol
             CurrentItemId = 76
@@ -132,15 +132,15 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 
         ElseIf CurButton = btnSymbolColor.Name Then              'Symbol Edge, Mixed Symbol
             CurrentItemId = 77
-            PlotRenderer3.EditColor(btnSymbolColor, SurfacePlot.FillStrip(0).Line.Fill.SolidColor, FormType)
+            PlotRenderer3.EditColor(btnSymbolColor, SurfacePlot.FillStrip(0).FillFormat.Fill.SolidColor, FormType)
 
         ElseIf CurButton = btnSymbolDarkColor.Name Then          'Symbol Edge, Dark Symbol
             CurrentItemId = 78
-            PlotRenderer3.EditColor(btnSymbolDarkColor, SurfacePlot.FillStrip(1).Line.Fill.SolidColor, FormType)
+            PlotRenderer3.EditColor(btnSymbolDarkColor, SurfacePlot.FillStrip(1).FillFormat.Fill.SolidColor, FormType)
 
         ElseIf CurButton = btnSymbolBorderColor.Name Then        'Symbol Edge, Border Color
             CurrentItemId = 79
-            PlotRenderer3.EditColor(btnSymbolBorderColor, SurfacePlot.FillStrip(2).Line.Fill.SolidColor, FormType)
+            PlotRenderer3.EditColor(btnSymbolBorderColor, SurfacePlot.FillStrip(2).FillFormat.Fill.SolidColor, FormType)
 
         End If
 
@@ -358,10 +358,10 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 
             ' The fields are reloaded whether or not the line is active, so they always show the
             ' stored end values of the selected line.
-            Me.txtLineValueX1.Text = .Line(Boff).X1
-            Me.txtLineValueX2.Text = .Line(Boff).X2
-            Me.txtLineValueY1.Text = .Line(Boff).Y1
-            Me.txtLineValueY2.Text = .Line(Boff).Y2
+            Me.txtLineValueX1.Text = .Line(Boff).X12
+            Me.txtLineValueX2.Text = .Line(Boff).X22
+            Me.txtLineValueY1.Text = .Line(Boff).Y12
+            Me.txtLineValueY2.Text = .Line(Boff).Y22
 
         End With
 

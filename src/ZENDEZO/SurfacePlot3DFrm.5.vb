@@ -21,7 +21,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
     Private WithEvents shapeContainer2 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
 
     Private Sub ApplyPlotSubTypeSettings()
-        Select Case InputModel.SPL.PlotSubType
+        Select Case InputModel.PlotParams.PlotSubType
             Case 3
                 _textB = StringTable.ReadString(46208)
                 _textC = StringTable.ReadString(46311)
@@ -52,13 +52,13 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         Dim CheckBoxNC8 As RenlevoControls.CheckBoxNC
 
         _loadState = 1
-        InputModel.SPL.Formtype = FormType
+        InputModel.PlotParams.Formtype = FormType
 
         Cursor.Current = Cursors.WaitCursor
 
         GetCheckBox034.Checked = GlobalSettings.ShowYAxis
         RunButton.Visible = (GlobalSettings.CurrentProjectInfo.VersionType = Licensing.myLicense.Test)
-        Select Case InputModel.SPL.GraphicsInitType
+        Select Case InputModel.PlotParams.GraphicsInitType
             Case 1
                 CurveFitting.UniqueNameCounter = CurveFitting.UniqueNameCounter + 1
                 CheckBoxNC8 = GridCheckBox
@@ -66,19 +66,19 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
                 CheckBoxNC8.Checked = GlobalSettings.IsPrinting
                 CheckBoxNC8.Text = GlobalSettings.LocalizedTextTwo
                 CheckBoxNC8 = Nothing
-                InputModel.SPL.MetaFileName = ""
+                InputModel.PlotParams.MetaFileName = ""
                 ' When InString matches this table entry, the subtype defaults are written back
                 ' into InString. LoadFromString then always receives serialized plot state.
                 If InputModel.InString = StringTable.ReadString(47331) Then
-                    SurfacePlot.ResetDefaults(InputModel.SPL.PlotSubType)
+                    SurfacePlot.ResetDefaults(InputModel.PlotParams.PlotSubType)
                     InputModel.InString = SurfacePlot.Serialize()
                 End If
-                SurfacePlot.PlotSubType = InputModel.SPL.PlotSubType
+                SurfacePlot.PlotSubType = InputModel.PlotParams.PlotSubType
                 ApplyPlotSubTypeSettings()
                 SurfacePlot.LoadFromString(InputModel.InString)
                 ' Init type 2 loads saved state only. Types 1 and others generate random data
                 ' after the plot settings are in place.
-                SurfacePlotBuilder.GenerateRandomData(SurfacePlot.Ex, InputModel)
+                SurfacePlotBuilder.GenerateRandomData(SurfacePlot.ContourLimits, InputModel)
                 OrangeButtonG.Visible = True
                 GetButton102.Text = StringTable.ReadString(76433)
             Case 2
@@ -89,12 +89,12 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
                 CheckBoxNC8 = Nothing
                 ' Init types 1 and 2 clear the image file name. Other init types keep the earlier
                 ' name, which the close handler may then delete.
-                InputModel.SPL.MetaFileName = ""
-                SurfacePlot.PlotSubType = InputModel.SPL.PlotSubType
+                InputModel.PlotParams.MetaFileName = ""
+                SurfacePlot.PlotSubType = InputModel.PlotParams.PlotSubType
                 ' This is the same default substitution as in case 1, so LoadFromString gets
                 ' serialized state here too.
                 If InputModel.InString = StringTable.ReadString(47331) Then
-                    SurfacePlot.ResetDefaults(InputModel.SPL.PlotSubType)
+                    SurfacePlot.ResetDefaults(InputModel.PlotParams.PlotSubType)
                     InputModel.InString = SurfacePlot.Serialize()
                 End If
                 ApplyPlotSubTypeSettings()
@@ -102,14 +102,14 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
                 OrangeButtonG.Visible = False
                 GetButton102.Text = StringTable.ReadString(76494)
             Case Else
-                SurfacePlot.PlotSubType = InputModel.SPL.PlotSubType
-                SurfacePlot.ResetDefaults(InputModel.SPL.PlotSubType)
+                SurfacePlot.PlotSubType = InputModel.PlotParams.PlotSubType
+                SurfacePlot.ResetDefaults(InputModel.PlotParams.PlotSubType)
                 ApplyPlotSubTypeSettings()
-                SurfacePlotBuilder.GenerateRandomData(SurfacePlot.Ex, InputModel)
+                SurfacePlotBuilder.GenerateRandomData(SurfacePlot.ContourLimits, InputModel)
                 OrangeButtonG.Visible = True
                 GetButton102.Text = StringTable.ReadString(76433)
         End Select
-        AxisHelper.ChangeLabelOrientation(SurfacePlot.Axis, InputModel.SPL.Labels)
+        AxisHelper.ChangeLabelOrientation(SurfacePlot.Axis, InputModel.PlotParams.Labels)
         ' This must follow the Select, because it copies the button visibility chosen there.
         TopHeadingLine.Visible = OrangeButtonG.Visible
         _statusText = StringTable.ReadString(47414)
@@ -143,13 +143,13 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         RefreshPlot(False)
 
         ChartControl.Refresh()
-        ChartBuilder.FitChartToContent(SurfacePlot.PD, SurfacePlot.Legend, SurfacePlot.PlotWidth, SurfacePlot.PlotHeight, ChartControl, True)
+        ChartBuilder.FitChartToContent(SurfacePlot.PlotData, SurfacePlot.Legend, SurfacePlot.PlotWidth, SurfacePlot.PlotHeight, ChartControl, True)
         ChartHelpers.ApplyChartDock(GlobalSettings.ShowYAxis, ChartControl, False, 0)
         CurveFitting.AddVideoMenuItems(GraphPanel, OrangeButton, HelpMenuItem)
 
         ' The companion display is filled and shown only when LegendColumns is exactly 1.
         If GlobalSettings.LegendColumns = 1 Then
-            ChartBuilder.FitChartToContent(SurfacePlot.PD, SurfacePlot.Legend, SurfacePlot.PlotWidth, SurfacePlot.PlotHeight, AppHost.Forms.GetMetaDisplay3DForm.ChartView, True)
+            ChartBuilder.FitChartToContent(SurfacePlot.PlotData, SurfacePlot.Legend, SurfacePlot.PlotWidth, SurfacePlot.PlotHeight, AppHost.Forms.GetMetaDisplay3DForm.ChartView, True)
             ChartHelpers.ApplyChartDock(GetCheckBox034.Checked, AppHost.Forms.GetMetaDisplay3DForm.ChartView, False, 0)
             AppHost.Forms.GetMetaDisplay3DForm._formType = FormType
             AppHost.Forms.GetMetaDisplay3DForm.CurrentView = SurfacePlot.Layout3D.Clone
@@ -175,9 +175,9 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 
         ' The image file is deleted only when IsEmptyName returns nonzero and _countC is 0. In
         ' every other case the file stays on disk.
-        If PathHelper.IsEmptyName(InputModel.SPL.MetaFileName) <> 0 Then
+        If PathHelper.IsEmptyName(InputModel.PlotParams.MetaFileName) <> 0 Then
             If _countC = 0 Then
-                PathHelper.DeleteFile(InputModel.SPL.MetaFileName) ' REMOVE THIS FILE AFTER IT IS DISPLAYED
+                PathHelper.DeleteFile(InputModel.PlotParams.MetaFileName) ' REMOVE THIS FILE AFTER IT IS DISPLAYED
             End If
         End If
 

@@ -167,7 +167,7 @@ Partial Public NotInheritable Class Symbol3DFrm
       Me.CheckBox7.Checked = _changeAllSettings.BorderTransparencyActive
       Me.Panel6.Top = Me.Label8.Top - 2
       If _isFillEnabled Then
-        Me.RadioButton1.Text = StringTable.GetString(171866) & _presetName
+        Me.RadioButton1.Text = StringTable.ReadString(171866) & _presetName
         Me.SplitButton2.Location = New System.Drawing.Point(Me.Panel6.Left + Me.RadioButton3.Right + ImageFactory.ScaleWidth(5), Me.Panel6.Top + Me.RadioButton3.Top - ImageFactory.Get(6))
       Else
         Me.RadioButton1.Visible = False
@@ -189,7 +189,7 @@ Partial Public NotInheritable Class Symbol3DFrm
       ' its place, 3 scaled pixels further left.
       If _presetIndex = GlobalSettings.DefaultEndIndex Then
         Me.SplitButton2.Visible = False
-        Me.Label12.Text = StringTable.GetString(171901) & _presetName & StringTable.GetString(37224)
+        Me.Label12.Text = StringTable.ReadString(171901) & _presetName & StringTable.ReadString(37224)
         Me.Label12.Left = Me.SplitButton2.Left - ImageFactory.ScaleWidth(3)
       Else
         Me.Label12.Visible = False
