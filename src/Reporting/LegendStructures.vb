@@ -545,5 +545,73 @@ Partial Module LegendStructures
 
     End Structure ' BarType
 
+    ''' <summary>
+    ''' One data point of a plot: position, frequency and weight, label, group, the
+    ''' group-sequential boundaries of its look and its error-bar data.
+    ''' </summary>
+    <Serializable()>
+    Public Structure PlotArrayType : Implements ICloneable
+        Public X, Y, Z As Double
+        Public F, W As Double
+        Public XScaled, YScaled, ZScaled As Double
+        Public Resid, RStudent As Double
+        Public Text As String
+        Public Group, GroupActual, Grp1, Grp2, Grp3, Grp4 As Integer
+        Public Subject, Row As Integer
+        Public GS() As GrpSeqDataType
+        Public ErrX, ErrY As ErrorDataType
+
+        Public Function Clone() As Object Implements ICloneable.Clone
+            Dim copy As PlotArrayType = Me
+            If GS IsNot Nothing Then copy.GS = CType(GS.Clone(), GrpSeqDataType())
+            copy.ErrX = CType(ErrX.Clone(), ErrorDataType)
+            copy.ErrY = CType(ErrY.Clone(), ErrorDataType)
+            Return copy
+        End Function
+    End Structure
+
+    ''' <summary>
+    ''' Boundaries and information of one look of a group-sequential design.
+    ''' </summary>
+    <Serializable()>
+    Public Structure GrpSeqDataType
+        Public Eff1, Eff2, Fut1, Fut2 As Double
+        Public X, Info, N, N1, N2, Time As Double
+        Public AlfSpnd, BetSpnd As Double
+        Public Look, ZType As Integer
+    End Structure
+
+    ''' <summary>
+    ''' The values behind one error bar (Vals(1 To N)), their summaries, the bar ends and
+    ''' the user-given delta and bounds.
+    ''' </summary>
+    <Serializable()>
+    Public Structure ErrorDataType : Implements ICloneable
+        Public N As Integer
+        Public Vals() As Double
+        Public Mean, Median, Variance, SD, SE, Min, Max, Range As Double
+        Public BarLow, BarHigh As Double
+        Public UserDelta, UserLowerBound, UserUpperBound As Double
+
+        Public Function Clone() As Object Implements ICloneable.Clone
+            Dim copy As ErrorDataType = Me
+            If Vals IsNot Nothing Then copy.Vals = CType(Vals.Clone(), Double())
+            Return copy
+        End Function
+    End Structure
+
+    ''' <summary>
+    ''' One slice of a pie chart: its value, position and group.
+    ''' </summary>
+    <Serializable()>
+    Public Structure PieArrayType : Implements ICloneable
+        Public X, Y As Double
+        Public Group As Integer
+
+        Public Function Clone() As Object Implements ICloneable.Clone
+            Return Me
+        End Function
+    End Structure
+
 End Module ' LegendStructures
 End Namespace

@@ -237,6 +237,14 @@ Module RegressionMatrices
 		Dim NumContinuousVars As Integer
 		Dim NumLevels As Integer
 		'' of variable
+
+		Public Function Clone() As Object
+			Dim Q As MLVarCCType = Me
+			If ClassVarId IsNot Nothing Then Q.ClassVarId = CType(ClassVarId.Clone(), Integer())
+			If ClassLvl IsNot Nothing Then Q.ClassLvl = CType(ClassLvl.Clone(), Integer())
+			If ContinuousVarId IsNot Nothing Then Q.ContinuousVarId = CType(ContinuousVarId.Clone(), Integer())
+			Return Q
+		End Function
 	End Structure
 
 	<Serializable>
