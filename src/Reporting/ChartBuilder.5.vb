@@ -328,7 +328,7 @@ Partial Module ChartBuilder
     ''' axis gets planes only when its mean-plane line or fill is active: X uses the bottom plane, Y
     ''' the lateral plane and Z the back depth plane.
     ''' </summary>
-    Public Sub ApplyMeanPlanes(ByVal Plot As ScatterPlot3DType, ByVal Stats As GroupStatistics(), ByRef Chart As NChart)
+    Public Sub ApplyMeanPlanes(ByVal Plot As ScatterPlot3DType, ByVal Stats As LegendStructures.GroupStatistics(), ByRef Chart As NChart)
 
         If Plot.MeanPlaneXLine.Active <> 0 Or Plot.MeanPlaneXFill.Active <> _YesNo.No Then
             For Group = 1 To Plot.PlotData.NumGroups

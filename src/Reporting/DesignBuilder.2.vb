@@ -4,7 +4,6 @@ Option Explicit On
 Namespace Reporting
 
     Partial Friend NotInheritable Class DesignBuilder
-        Private _intArray08() As Integer
 
         ''' <summary>
         ''' Runs the whole step from the panel selections to the report. Error exits: runtime errors

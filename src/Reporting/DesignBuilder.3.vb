@@ -1,8 +1,6 @@
 Namespace Reporting
     Friend NotInheritable Partial Class DesignBuilder
 
-        Private ShiftedCounts() As Integer
-        Private Mapping() As Integer
 
         ''' <summary>
         ''' Builds the design columns for each active case and accumulates

@@ -2,7 +2,6 @@ Namespace Reporting
 
 	Partial Friend NotInheritable Class DesignBuilder
 
-		Private LinkedIndices() As Integer
 
 		Private Sub Calculate()
 			With _panel : StyleMapper.AppendLine(.RichTextBox_Notes, _messages(87)) : End With

@@ -3,8 +3,6 @@ Imports Microsoft.VisualBasic.CompilerServices
 Namespace Reporting
     Partial Friend NotInheritable Class DesignBuilder
 
-        Private _intArray07 As Integer()
-        Private Weights2 As Integer()
         Private _missingValues As Object(,)
         Private _objectMatrix02 As Object(,)
         Private _numericValues As Object()

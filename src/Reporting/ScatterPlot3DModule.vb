@@ -1463,7 +1463,7 @@ Module ScatterPlot3DModule
       Dim CurGroup, NumGroups As Integer
       Dim PlotVal() As PlotArrayType
       Dim nData, NumSubjects As Integer
-      Dim GStats() As GroupStatistics
+      Dim GStats() As LegendStructures.GroupStatistics
       Dim GValues As GroupCounter
       Dim SubjectCount(), Subjects() As Integer
       Dim XScaleTemp, BarWidth As Double
@@ -1916,7 +1916,7 @@ Module ScatterPlot3DModule
    ''' and regression series, legend, lighting and projection.
    ''' </summary>
    Public Sub BuildChart(ByRef plt3dData As ScatterPlot3DInType, ByRef plt3dType As ScatterPlot3DType,
-                         ByRef GStats() As GroupStatistics,
+                         ByRef GStats() As LegendStructures.GroupStatistics,
                          ByRef plt3dChart As NChartControl)
       'Adds in markers
       Dim plt3dCh = plt3dChart.Charts(0)

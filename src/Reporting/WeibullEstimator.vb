@@ -228,7 +228,7 @@ L1:
     End Sub
 
 
-    Sub BuildSurvivalPlotData(ByVal kind As PlotKind, ByVal groupIndex As Integer,
+    Sub BuildSurvivalPlotData(ByVal kind As KMPlotFileModule.PlotKind, ByVal groupIndex As Integer,
         ByRef state As WeibullState, ByRef rows() As WeibullRowType, ByRef plot As LinePlotDataType)
         If state.RowCount < 1 Then Return
         With plot
@@ -238,16 +238,16 @@ L1:
         End With
         Dim value, lower, upper As Double, row, remaining, deaths As Integer
         Select Case kind
-            Case PlotKind.TopLabel
+            Case KMPlotFileModule.PlotKind.TopLabel
                 value = 1.0#
                 upper = 1.0#
                 lower = 1.0#
-            Case PlotKind.BottomLabel
+            Case KMPlotFileModule.PlotKind.BottomLabel
                 value = 0.0#
                 upper = 0.0#
                 lower = 0.0#
         End Select
-        Call AddDataPoint(0.0#, value, lower, upper, 0, plot)
+        Call KMPlotFileModule.AddDataPoint(0.0#, value, lower, upper, 0, plot)
         remaining = CInt(state.Groups(groupIndex).SumFailedCount)
         For row = 1 To state.RowCount
             With rows(row)
@@ -255,24 +255,24 @@ L1:
                     deaths = CInt(deaths + .Count)
                     ' Each counted row adds two points at one time, the old value and then the new
                     ' one, which draws a vertical step. remaining drops only after both.
-                    Call AddDataPoint(.Time, value, lower, upper, 0, remaining, 0, deaths, plot, True)
+                    Call KMPlotFileModule.AddDataPoint(.Time, value, lower, upper, 0, remaining, 0, deaths, plot, True)
                     Select Case kind
-                        Case PlotKind.TopLabel
+                        Case KMPlotFileModule.PlotKind.TopLabel
                             value = .SurvivalCL(state.Index3).Value
                             upper = .SurvivalCL(state.Index3).Upper
                             lower = .SurvivalCL(state.Index3).Lower
-                        Case PlotKind.BottomLabel
+                        Case KMPlotFileModule.PlotKind.BottomLabel
                             value = .Hazard(state.Index3).Value
                             upper = .Hazard(state.Index3).Upper
                             lower = .Hazard(state.Index3).Lower
                     End Select
-                    Call AddDataPoint(.Time, value, lower, upper, 0, remaining, 0, deaths, plot, True)
+                    Call KMPlotFileModule.AddDataPoint(.Time, value, lower, upper, 0, remaining, 0, deaths, plot, True)
                     remaining = CInt(remaining - .Count)
                 End If
             End With
         Next
         ' The last level is extended to TMaxCensor only when a step was drawn.
-        If state.Groups(groupIndex).TMaxFail < state.Groups(groupIndex).TMaxCensor AndAlso plot.NumDataPoints > 1 Then Call AddDataPoint(state.Groups(groupIndex).TMaxCensor, value, lower, upper, 0, plot)
+        If state.Groups(groupIndex).TMaxFail < state.Groups(groupIndex).TMaxCensor AndAlso plot.NumDataPoints > 1 Then Call KMPlotFileModule.AddDataPoint(state.Groups(groupIndex).TMaxCensor, value, lower, upper, 0, plot)
         ReDim Preserve plot.XYData(plot.NumDataPoints)
     End Sub
 
@@ -286,7 +286,7 @@ L1:
         End With
         Dim idx As Integer
         For idx = 1 To count
-            Call AddDataPoint(values(0, grp, idx), values(2, grp, idx), plot)
+            Call KMPlotFileModule.AddDataPoint(values(0, grp, idx), values(2, grp, idx), plot)
         Next
         ReDim Preserve plot.XYData(plot.NumDataPoints)
     End Sub

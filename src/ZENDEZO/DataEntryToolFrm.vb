@@ -25,7 +25,6 @@ Partial Public NotInheritable Class DataEntryToolFrm
     Private _displayNames As String()
     Private _searchMode As SearchMode
     Private _isLoading As Boolean
-    Friend _currentMode As SearchMode
 
     Private Sub InitializeDataEntry(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Dim MySelectedIndex As Integer

@@ -7,7 +7,7 @@ Imports Reporting.Constants
 Namespace ZENDEZO
 Partial Public NotInheritable Class DescTables11
 
-    Private Function BuildTableForColumns(ByVal WorkingTd As Block, ByVal Options As PanelState) As MainState
+    Private Function BuildTableForColumns(ByVal WorkingTd As Block, ByVal Options As Constants.PanelState) As MainState
 
         'This Function is used to create an alternate version (active table) from the original (working table).
         'It can change the header and item locations and replace contents

@@ -11,7 +11,7 @@ Namespace ZENDEZO
         ''' cell row 4. Data and Stats give one output table, and DataAndStats gives one per source
         ''' page.
         ''' </summary>
-        Private Function BuildSingleAxisTable(ByVal Tab As Block, ByVal Opt As PanelState) As MainState
+        Private Function BuildSingleAxisTable(ByVal Tab As Block, ByVal Opt As Constants.PanelState) As MainState
 
             Dim Result As MainState
             Dim i As Int32

@@ -5,7 +5,7 @@ Imports Reporting.Reporting2
 Namespace ZENDEZO
 Partial Public NotInheritable Class DescTables11
     Dim HeaderInfo As HeType, ResultIndex As Integer, RowDim As Integer, Captions$()
-    Dim Rulers() As RulerType, SectionCount As Integer, _sectionArray() As SectionListType, ResultNames$()
+    Dim Rulers() As RulerType, SectionCount As Integer
     Private Sub FillCellGrid(startIndex As Integer, ByRef cellGrid(,) As TableValue, ByRef tableBlock As Block)
         Dim i = 0, cellIndex As Integer
         For x = 1 To tableBlock.MaxColumn
@@ -22,7 +22,7 @@ Partial Public NotInheritable Class DescTables11
             Next
         Next
     End Sub
-    Private Sub WriteTableTitle(ByRef tableBlock As Block, ByRef state As PanelState)
+    Private Sub WriteTableTitle(ByRef tableBlock As Block, ByRef state As Constants.PanelState)
         If HasSecondaryRange = 0 And HasQuaternaryRange = 0 Then Exit Sub
         Dim s = ""
         Select Case state.TotalContents
@@ -46,7 +46,7 @@ Partial Public NotInheritable Class DescTables11
             AutoReportModule.SyncState(ResultIndex, s, HeaderInfo.Ptt.Line2b, 32, 33, 1, ResultNames, SectionCount, Captions, Rulers, _sectionArray, HeaderInfo)
         End If
     End Sub
-    Private Sub WriteSectionTitle(firstIndex As Integer, secondIndex As Integer, ByRef mainBlock As Block, ByRef subBlock As Block, ByRef state As PanelState)
+    Private Sub WriteSectionTitle(firstIndex As Integer, secondIndex As Integer, ByRef mainBlock As Block, ByRef subBlock As Block, ByRef state As Constants.PanelState)
         If HasPrimaryRange = 0 And HasTertiaryRange = 0 Then Exit Sub
         Dim text$ = ""
         ResultIndex = 0

@@ -117,9 +117,6 @@ Partial Public NotInheritable Class GrdFrm
     Private _undoEnabledFlag As Boolean = True
     Private _pendingEntries As New Collection(Of ProcDataHelpers.PendingEntry)
 
-    Public Property RecentList As ContextMenuStrip = New ContextMenuStrip()
-    Public Property FavoritesList As ContextMenuStrip = New ContextMenuStrip()
-    Public Property CurrentsList As ContextMenuStrip = New ContextMenuStrip()
 
 End Class
 End Namespace

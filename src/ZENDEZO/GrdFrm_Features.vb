@@ -7,8 +7,8 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class GrdFrm
 	Inherits System.Windows.Forms.Form
 
-	Public WithEvents Menu_File, Menu_File_New, Menu_File_Open, Menu_File_PrinterSetup, Menu_File_PrintSetup, Menu_File_Print, Menu_File_Save, Menu_File_SaveAs, Menu_File_Exit, Menu_File_Last1, Menu_File_Last2, Menu_File_Last3, Menu_File_Last4, Menu_File_Last5, Menu_File_Last6, Menu_File_Last7, Menu_File_Last8, Menu_Edit, Menu_Window_Spreadsheet, Menu_Help, Menu_Help_PurchaseInfo As ToolStripMenuItem
-	Public WithEvents Menu_File_OpenExample, Menu_Help_DemoVideo, Menu_Help_FeaturesVideo, Menu_File_Merge As ToolStripMenuItem
+	Public WithEvents Menu_File As ToolStripMenuItem
+	Public WithEvents Menu_File_OpenExample As ToolStripMenuItem
 
 	Private Sub InitializeMenus()
 		Dim item As Integer

@@ -9,9 +9,6 @@ Partial Public NotInheritable Class PasswordForm
 
     'Required by the Windows Form Designer
 
-    Public Property RecentList As System.Windows.Forms.ContextMenuStrip = New System.Windows.Forms.ContextMenuStrip()
-    Public Property FavoritesList As System.Windows.Forms.ContextMenuStrip = New System.Windows.Forms.ContextMenuStrip()
-    Public Property CurrentsList As System.Windows.Forms.ContextMenuStrip = New System.Windows.Forms.ContextMenuStrip()
 
     Friend _isLayoutSuspended As Boolean = True
     Friend _isToolbarHidden As Boolean = False

@@ -8,9 +8,9 @@ Partial Public NotInheritable Class PasswordForm
 	Public WithEvents Menu_Analysis As ToolStripMenuItem
 	Public WithEvents Menu_Graphics As ToolStripMenuItem
 	Public WithEvents P_140_DataEntrySearch_3 As ToolStripMenuItem
-	Public WithEvents RecentList As ContextMenuStrip
-	Public WithEvents FavoritesList As ContextMenuStrip
-	Public WithEvents CurrentsList As ContextMenuStrip
+	Public WithEvents RecentList As ContextMenuStrip = New ContextMenuStrip()
+	Public WithEvents FavoritesList As ContextMenuStrip = New ContextMenuStrip()
+	Public WithEvents CurrentsList As ContextMenuStrip = New ContextMenuStrip()
 
 	Private Sub InitializeForm(sendr As Object, e As EventArgs) Handles MyBase.Load
 		SuspendLayout()

@@ -5,13 +5,12 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class ScatterPlot3DFrm
     Inherits System.Windows.Forms.Form
 
-    Dim _extentDirty%
 
     ''' <summary>
     ''' These maps are read at list index + 1, so slot 0 does not stand for any list row. For
     ''' example, list row 0 maps through element 1.
     ''' </summary>
-    Dim _intArray2%(), ItemIndexMap%(), _vertLabIndex%()
+    Dim _intArray2%(), _vertLabIndex%()
 
     Private Sub ComboBoxTextChanged(ByVal d As Object, ByVal e As System.EventArgs)
 

@@ -19,8 +19,6 @@ Partial Public NotInheritable Class BarChart3DFrm
     Friend WithEvents PrintButton As RenlevoControls.ButtonNC
     Friend WithEvents CloseButton As RenlevoControls.ButtonNC
     Friend WithEvents BorderPanel As RenlevoControls.PanelBlueBorder
-    Friend WithEvents ColorButton As RenlevoControls.ButtonOrange
-    Friend WithEvents FontButton As RenlevoControls.ButtonOrange
     Friend WithEvents ColorsTabPage As System.Windows.Forms.TabPage
     Friend WithEvents LabelsTabPage As System.Windows.Forms.TabPage
     Friend WithEvents AxesTabPage As System.Windows.Forms.TabPage

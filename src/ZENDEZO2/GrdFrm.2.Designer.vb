@@ -18,38 +18,13 @@ Partial NotInheritable Class GrdFrm
     Friend WithEvents fileExportFixedItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents exportSeparator53 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents fileExportOtherItem As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Menu_Edit_Undo As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents editRedoItem As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Menu_Edit_Cut As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Menu_Edit_Copy As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Menu_Edit_Paste As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Menu_Edit_PasteRotated As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Menu_Edit_Clear As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Menu_Edit_Find As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Menu_Edit_Replace As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents editContextMenu As System.Windows.Forms.ContextMenuStrip
-    Public WithEvents Context_Edit_Undo As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents contextEditRedoItem As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Context_Edit_Cut As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Context_Edit_Copy As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Context_Edit_Paste As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Context_Edit_PasteRotated As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Context_Edit_Clear As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Context_Edit_Find As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Context_Edit_Replace As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Context_Edit_ResizeRC_Defaults As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Context_Edit_ResizeRC_DataTitles As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Context_Edit_ResizeRC_Data As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents fpsSplit As RenlevoControls.SplitContainerNC
     Friend WithEvents viEditContextMenu As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents viContextEditItem As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Context_EditVI_Undo As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents viContextRedoItem As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Context_EditVI_Cut As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Context_EditVI_Copy As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Context_EditVI_Paste As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Context_EditVI_PasteRotated As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Context_EditVI_Clear As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents fpsViLongSheet As FarPoint.Win.Spread.SheetView
     Friend WithEvents viContextValueLabelHomeItem As System.Windows.Forms.ToolStripMenuItem
 #End Region

@@ -5,12 +5,8 @@ Partial Public NotInheritable Class GrdFrm
 
 
 
-    Public WithEvents Menu_Edit_ConditionalSearch As System.Windows.Forms.ToolStripMenuItem
 
 
-    Public WithEvents RecentList As ContextMenuStrip
-    Public WithEvents FavoritesList As ContextMenuStrip
-    Public WithEvents CurrentsList As ContextMenuStrip
 
     Private Event UndoRedo As FarPoint.Win.Spread.UndoRedo.UndoRedoEventHandler
 End Class

@@ -45,8 +45,6 @@ Partial Public NotInheritable Class GrdFrm
     Friend WithEvents _helpVideosFiltersItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _helpVideosDataFillToolItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _purchaseButton As RenlevoControls.ButtonOrange
-    Public WithEvents Menu_Edit_CopyWithFilter As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Context_Edit_CopyWithFilter As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _dataContrastsItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _separator79 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents _toolsBoxCoxItem As System.Windows.Forms.ToolStripMenuItem

@@ -19,7 +19,6 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 
     Friend WithEvents spinNumCalc As RenlevoControls.SpinBoxNC
 
-    Friend WithEvents label8 As System.Windows.Forms.Label
 
     Friend WithEvents spinAlphaCL As RenlevoControls.SpinBoxNC
 
@@ -44,7 +43,6 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 
     Friend WithEvents spinRowsInSmooth As RenlevoControls.SpinBoxNC
 
-    Friend WithEvents label7 As System.Windows.Forms.Label
 
     Friend WithEvents spinLoessRobIter As RenlevoControls.SpinBoxNC
 
@@ -52,16 +50,12 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 
     Friend WithEvents spinNumCalcLoess As RenlevoControls.SpinBoxNC
 
-    Friend WithEvents label11 As System.Windows.Forms.Label
-
-    Friend WithEvents label13 As System.Windows.Forms.Label
-
-    Friend WithEvents label15 As System.Windows.Forms.Label
 
 
 
 
-    Friend WithEvents label17 As System.Windows.Forms.Label
+
+
 
 
     Friend WithEvents checkRemoveIntercept As RenlevoControls.CheckBoxNC

@@ -18,7 +18,6 @@ Partial Public NotInheritable Class VarSelFrm
 	Friend WithEvents toolTip1 As RenlevoControls.ToolTipNC
 	Private WithEvents btnAdd As RenlevoControls.ButtonNC
 	Private WithEvents editMenu As System.Windows.Forms.MenuStrip
-	Friend WithEvents menuEdit As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents menuEditSelectAll As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents separator2 As System.Windows.Forms.ToolStripSeparator
 	Friend WithEvents menuEditClear As System.Windows.Forms.ToolStripMenuItem
