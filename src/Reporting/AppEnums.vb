@@ -334,11 +334,20 @@ Partial Module AppEnums
     Public Structure GroupByDefinition
         Public IsEnabled As Boolean
         Public ShowDetails As Boolean
-        Public FilterValue As String
         Public Filter As FilterType
         Public FilterDefined, FilterActive, FilterON, FilterChanged, UseSavedFilter As Boolean
         Public FreezeSubsetON, CaseIdActive, PickAndChoose As Boolean
         Public ImportCancelled, ImportedDataRefresh, RefreshNeeded As Boolean
+
+        ''' <summary>The filter is read and written under this name too.</summary>
+        Public Property FilterValue As FilterType
+            Get
+                Return Filter
+            End Get
+            Set(value As FilterType)
+                Filter = value
+            End Set
+        End Property
 
         ''' <summary>Clears the filter and the flags. Returns True.</summary>
         Public Function ResetState() As Boolean

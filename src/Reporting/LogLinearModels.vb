@@ -214,6 +214,13 @@ Module LogLinearModels
         Public NumCatVarIdUsed As Integer
         Public CatVarIdUsed() As Integer
         Public VariableNames As Integer
+        ' The data of a count-regression part: row values, missing counts, ranges and sums.
+        Public NumRows As MLCountType
+        Public N, Nrows, NumMissing, XMissing As Integer
+        Public XObs() As Object
+        Public Xi() As Integer
+        Public MinHold(), MaxHold(), Mean() As Double
+        Public Nobs, SumWeights, SumY, SumT, SumYLnY, SumYLnT, SumLogGammaY1, MuBar As Double
 
         Public Function Clone() As Object Implements ICloneable.Clone
             Dim copy As MdlModelType = Me

@@ -217,4 +217,190 @@ Namespace ZENDEZO
             Return A
         End Function
     End Structure
+
+    ''' <summary>One fitted sub-model: active columns, coefficients, gradient, Hessian and fit statistics.</summary>
+    <Serializable()>
+    Friend Structure NBSubModelType : Implements ICloneable
+        Public NumActiveXs As Integer
+        Public IXD() As Integer
+        Public Beta(), BetaNew(), Grad() As Double
+        Public Hess(,), HessInv(,) As Double
+        Public Iterations As Integer
+        Public LogLike, PctDiffLL, AIC1, AICn, SumLogFactorialY As Double
+        Public LogLike0, LogLikeMax, LLBest, Deviance, R2 As Double
+        Public BIC_L, BIC_Q, BIC_R As Double
+
+        Friend Function Clone() As Object Implements ICloneable.Clone
+            Dim A As NBSubModelType = Me
+            If Not IXD Is Nothing Then A.IXD = CType(IXD.Clone, Integer())
+            If Not Beta Is Nothing Then A.Beta = CType(Beta.Clone, Double())
+            If Not BetaNew Is Nothing Then A.BetaNew = CType(BetaNew.Clone, Double())
+            If Not Grad Is Nothing Then A.Grad = CType(Grad.Clone, Double())
+            If Not Hess Is Nothing Then A.Hess = CType(Hess.Clone, Double(,))
+            If Not HessInv Is Nothing Then A.HessInv = CType(HessInv.Clone, Double(,))
+            Return A
+        End Function
+    End Structure
+
+    ''' <summary>The settings, data sums and results of one zero-inflated Poisson regression run; Mdl(0) is the count model, Mdl(1) the zero model.</summary>
+    <Serializable()>
+    Friend Structure ZIPRegSumType : Implements ICloneable
+        Public Mdl() As NpgParserMod.MdlModelType
+        Public FormError As String
+        Public CcStr As String
+        Public Alpha, ZAlpha As Double
+        Public MaxIterations, MinBetaChange As Double
+        Public SSType, SSMaxVars, Hierarchical, SkipChars, ResType, PhiFlag As Integer
+        Public Exposure, PcntZero As Double
+        Public NumECnts As Integer
+        Public ECnt() As Double
+        Public Status() As Integer
+        Public Iterations As Integer
+        Public LogLike, LogLike0, LogLikeMax, DevP, Pearson As Double
+        Public NX As Integer
+
+        Friend Function Clone() As Object Implements ICloneable.Clone
+            Dim A As ZIPRegSumType = Me
+            If Not Mdl Is Nothing Then
+                A.Mdl = New NpgParserMod.MdlModelType(Mdl.GetUpperBound(0)) {}
+                For i As Integer = 0 To Mdl.GetUpperBound(0)
+                    A.Mdl(i) = CType(Mdl(i).Clone, NpgParserMod.MdlModelType)
+                Next i
+            End If
+            If Not ECnt Is Nothing Then A.ECnt = CType(ECnt.Clone, Double())
+            If Not Status Is Nothing Then A.Status = CType(Status.Clone, Integer())
+            Return A
+        End Function
+    End Structure
+
+    ''' <summary>One fitted sub-model: active columns, coefficients, gradient, Hessian and fit statistics.</summary>
+    <Serializable()>
+    Friend Structure ZIPSubModelType : Implements ICloneable
+        Public NumActiveXs As Integer
+        Public IXD() As Integer
+        Public Beta(), BetaNew(), Grad() As Double
+        Public Hess(,), HessInv(,) As Double
+        Public Iterations As Integer
+        Public LogLike, PctDiffLL, AIC1, AICn, SumLogFactorialY As Double
+
+        Friend Function Clone() As Object Implements ICloneable.Clone
+            Dim A As ZIPSubModelType = Me
+            If Not IXD Is Nothing Then A.IXD = CType(IXD.Clone, Integer())
+            If Not Beta Is Nothing Then A.Beta = CType(Beta.Clone, Double())
+            If Not BetaNew Is Nothing Then A.BetaNew = CType(BetaNew.Clone, Double())
+            If Not Grad Is Nothing Then A.Grad = CType(Grad.Clone, Double())
+            If Not Hess Is Nothing Then A.Hess = CType(Hess.Clone, Double(,))
+            If Not HessInv Is Nothing Then A.HessInv = CType(HessInv.Clone, Double(,))
+            Return A
+        End Function
+    End Structure
+
+    ''' <summary>One step of a stepwise or subset search (zero-inflated Poisson regression).</summary>
+    <Serializable()>
+    Friend Structure ZIPSSDetType
+        Dim Action As Integer
+        Dim Varin, VarOut As Integer
+        Dim NumTerms As Integer
+        Dim LogLike, Deviance, AIC1, AICn, R2 As Double
+    End Structure
+
+    ''' <summary>The form and fit of one model of a stepwise or subset search (zero-inflated Poisson regression).</summary>
+    <Serializable()>
+    Friend Structure ZIPSSSumType
+        Dim XIndexes() As Integer
+        Dim NumTerms, NumXs As Integer
+        Dim LogLike, Deviance, AIC1, AICn, R2 As Double
+    End Structure
+
+    ''' <summary>The settings, data sums and results of one zero-inflated negative binomial regression run; Models(0) is the count model, Models(1) the zero model.</summary>
+    <Serializable()>
+    Friend Structure ZINBRegSumType : Implements ICloneable
+        Public Models() As NpgParserMod.MdlModelType
+        Public FormError As String
+        Public CcStr As String
+        Public Alpha, ZAlpha As Double
+        Public MaxIterations, MinBetaChange As Double
+        Public SSType, SSMaxVars, Hierarchical, SkipChars, ResType, PhiFlag As Integer
+        Public Exposure, PcntZero As Double
+        Public NumECnts As Integer
+        Public ECnt() As Double
+        Public Status() As Integer
+        Public Iterations As Integer
+        Public LogLike, LogLike0, LogLikeMax, DevP, Pearson As Double
+        Public AlphaDisp, SSMaxR2 As Double
+        Public AlphaDispFlag, NumXs As Integer
+
+        Friend Function Clone() As Object Implements ICloneable.Clone
+            Dim A As ZINBRegSumType = Me
+            If Not Models Is Nothing Then
+                A.Models = New NpgParserMod.MdlModelType(Models.GetUpperBound(0)) {}
+                For i As Integer = 0 To Models.GetUpperBound(0)
+                    A.Models(i) = CType(Models(i).Clone, NpgParserMod.MdlModelType)
+                Next i
+            End If
+            If Not ECnt Is Nothing Then A.ECnt = CType(ECnt.Clone, Double())
+            If Not Status Is Nothing Then A.Status = CType(Status.Clone, Integer())
+            Return A
+        End Function
+    End Structure
+
+    ''' <summary>One fitted sub-model: active columns, coefficients, gradient, Hessian and fit statistics.</summary>
+    <Serializable()>
+    Friend Structure ZINBSubModelType : Implements ICloneable
+        Public NumActiveXs As Integer
+        Public IXD() As Integer
+        Public Beta(), BetaNew(), Grad() As Double
+        Public Hess(,), HessInv(,) As Double
+        Public Iterations As Integer
+        Public LogLike, PctDiffLL, AIC1, AICn, SumLogFactorialY As Double
+        Public IndexMap() As Integer
+
+        Friend Function Clone() As Object Implements ICloneable.Clone
+            Dim A As ZINBSubModelType = Me
+            If Not IXD Is Nothing Then A.IXD = CType(IXD.Clone, Integer())
+            If Not Beta Is Nothing Then A.Beta = CType(Beta.Clone, Double())
+            If Not BetaNew Is Nothing Then A.BetaNew = CType(BetaNew.Clone, Double())
+            If Not Grad Is Nothing Then A.Grad = CType(Grad.Clone, Double())
+            If Not Hess Is Nothing Then A.Hess = CType(Hess.Clone, Double(,))
+            If Not HessInv Is Nothing Then A.HessInv = CType(HessInv.Clone, Double(,))
+            If Not IndexMap Is Nothing Then A.IndexMap = CType(IndexMap.Clone, Integer())
+            Return A
+        End Function
+    End Structure
+
+    ''' <summary>One step of a stepwise or subset search (zero-inflated negative binomial regression).</summary>
+    <Serializable()>
+    Friend Structure ZINBSSDetType
+        Dim Action As Integer
+        Dim Varin, VarOut As Integer
+        Dim NumTerms As Integer
+        Dim LogLike, Deviance, AIC1, AICn, R2 As Double
+    End Structure
+
+    ''' <summary>The form and fit of one model of a stepwise or subset search (zero-inflated negative binomial regression).</summary>
+    <Serializable()>
+    Friend Structure ZINBSSSumType
+        Dim XIndexes() As Integer
+        Dim NumTerms, NumXs As Integer
+        Dim LogLike, Deviance, AIC1, AICn, R2 As Double
+    End Structure
+
+    ''' <summary>A Poisson regression fit: active columns, coefficients, inverse cross-products and error code.</summary>
+    Friend Structure PRSubModelType : Implements ICloneable
+        Public NumActiveXs As Integer
+        Public IXD() As Integer
+        Public Beta() As Double
+        Public XXI(,) As Double
+        Public Iterations, ier As Integer
+        Public LogLike, LLBest As Double
+
+        Friend Function Clone() As Object Implements ICloneable.Clone
+            Dim A As PRSubModelType = Me
+            If Not IXD Is Nothing Then A.IXD = CType(IXD.Clone, Integer())
+            If Not Beta Is Nothing Then A.Beta = CType(Beta.Clone, Double())
+            If Not XXI Is Nothing Then A.XXI = CType(XXI.Clone, Double(,))
+            Return A
+        End Function
+    End Structure
+
 End Namespace

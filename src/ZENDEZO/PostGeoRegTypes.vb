@@ -214,4 +214,29 @@ End Function
 End Structure
 
 
+
+''' <summary>One fitted sub-model: active columns, coefficients, gradient, Hessian and fit statistics.</summary>
+<Serializable()>
+Friend Structure GeoSubModelType : Implements ICloneable
+    Public NumActiveXs As Integer
+    Public IXD() As Integer
+    Public Beta(), BetaNew(), Grad() As Double
+    Public Hess(,), HessInv(,) As Double
+    Public Iterations As Integer
+    Public LogLike, PctDiffLL, AIC1, AICn, SumLogFactorialY As Double
+    Public LogLike0, LogLikeMax, LLBest, Deviance, R2 As Double
+    Public BIC_L, BIC_Q, BIC_R As Double
+
+    Friend Function Clone() As Object Implements ICloneable.Clone
+        Dim A As GeoSubModelType = Me
+        If Not IXD Is Nothing Then A.IXD = CType(IXD.Clone, Integer())
+        If Not Beta Is Nothing Then A.Beta = CType(Beta.Clone, Double())
+        If Not BetaNew Is Nothing Then A.BetaNew = CType(BetaNew.Clone, Double())
+        If Not Grad Is Nothing Then A.Grad = CType(Grad.Clone, Double())
+        If Not Hess Is Nothing Then A.Hess = CType(Hess.Clone, Double(,))
+        If Not HessInv Is Nothing Then A.HessInv = CType(HessInv.Clone, Double(,))
+        Return A
+    End Function
+End Structure
+
 End Namespace
