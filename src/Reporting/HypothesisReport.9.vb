@@ -8,7 +8,7 @@ Partial Module HypothesisReport
 	''' interval. Both receive the same corrected odds ratio as Value. The counts and z are passed
 	''' ByRef but are not changed.
 	''' </summary>
-	Public Sub ComputeExactLimits(ByRef countA As Double, ByRef countB As Double, ByRef countC As Double, ByRef countD As Double, ByRef z As Double, ByRef oddsLimits As ConfidenceLimits.ConLimType, ByRef exactLimits As ConfidenceLimits.ConLimType)
+	Public Sub ComputeExactLimits(ByRef countA As Double, ByRef countB As Double, ByRef countC As Double, ByRef countD As Double, ByRef z As Double, ByRef oddsLimits As EstimateTypes.ConLimType, ByRef exactLimits As EstimateTypes.ConLimType)
 
 		'---------------------------------------------------------------------------------
 		' This calculates the odds ratio and its 100(1-alpha) confidence limits assuming a
@@ -143,7 +143,7 @@ Partial Module HypothesisReport
 	''' Same as ComputeExactLimits, and also fills rawLimits with the Wald interval from the
 	''' uncorrected counts.
 	''' </summary>
-	Public Sub ComputeLimits(ByRef countA As Double, ByRef countB As Double, ByRef countC As Double, ByRef countD As Double, ByRef z As Double, ByRef oddsLimits As ConfidenceLimits.ConLimType, ByRef exactLimits As ConfidenceLimits.ConLimType, ByRef rawLimits As ConfidenceLimits.ConLimType)
+	Public Sub ComputeLimits(ByRef countA As Double, ByRef countB As Double, ByRef countC As Double, ByRef countD As Double, ByRef z As Double, ByRef oddsLimits As EstimateTypes.ConLimType, ByRef exactLimits As EstimateTypes.ConLimType, ByRef rawLimits As EstimateTypes.ConLimType)
 
 		'---------------------------------------------------------------------------------
 		' This calculates the odds ratio and its 100(1-alpha) confidence limits assuming a

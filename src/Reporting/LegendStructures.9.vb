@@ -638,6 +638,46 @@ Partial Module LegendStructures
 		Public Orientation As Integer
 		Public ShowLegend As Integer
 		Public ShowGroupsInLegend As Boolean
+
+		''' <summary>GroupLabels, as most callers name it (NumGLab counts it).</summary>
+		Public Property GLab As LegendGroupType()
+			Get
+				Return GroupLabels
+			End Get
+			Set(value As LegendGroupType())
+				GroupLabels = value
+			End Set
+		End Property
+
+		''' <summary>SymbolLabels, as most callers name it (NumSLab counts it).</summary>
+		Public Property SLab As LegendGroupType()
+			Get
+				Return SymbolLabels
+			End Get
+			Set(value As LegendGroupType())
+				SymbolLabels = value
+			End Set
+		End Property
+
+		''' <summary>TextLabels, as most callers name it (NumTLab counts it).</summary>
+		Public Property TLab As LegendGroupType()
+			Get
+				Return TextLabels
+			End Get
+			Set(value As LegendGroupType())
+				TextLabels = value
+			End Set
+		End Property
+
+		''' <summary>ValueLabels2, as most callers name it (NumVLab counts it).</summary>
+		Public Property VLab As LegendGroupType()
+			Get
+				Return ValueLabels2
+			End Get
+			Set(value As LegendGroupType())
+				ValueLabels2 = value
+			End Set
+		End Property
 	End Structure
 End Module
 #End Region

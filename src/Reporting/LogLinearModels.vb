@@ -16,6 +16,12 @@ Module LogLinearModels
         Tukey = 4
     End Enum
 
+    Public Enum GroupKind As Integer
+        Intercept = 0
+        MainEffect = 1
+        Interaction2 = 2
+    End Enum
+
     Public Enum GroupMode As Integer
         UnadjustedControl = 0
         BonferroniControl = 1
@@ -77,9 +83,13 @@ Module LogLinearModels
 
     ''' <summary>A least-squares mean or estimate with its standard error, t, p and limits.</summary>
     <Serializable()>
-    Public Structure LSMeanType
+    Public Structure LSMeanType : Implements ICloneable
         Public Label As String
         Public Mean, SE, T, DenDF, ProbLevel, Alpha, LCL, UCL As Double
+
+        Public Function Clone() As Object Implements ICloneable.Clone
+            Return Me
+        End Function
     End Structure
 
     ''' <summary>One linear test of a term: its L matrix, contrast, F test and estimate.</summary>
@@ -266,6 +276,85 @@ Module LogLinearModels
             If i IsNot Nothing Then copy.i = CType(i.Clone(), Integer())
             Return copy
         End Function
+    End Structure
+
+    ''' <summary>One level (row) of a term's least-squares means: its levels, coefficients and mean.</summary>
+    Public Structure StudyRow
+        Public Count As Integer
+        Public LevelValues() As Object
+        Public LevelIndexes() As Integer
+        Public CoefficientSet As AnalysisModels.MLObsType
+        Public LsMean As LSMeanType
+    End Structure
+
+    ''' <summary>The difference of two rows of a term, unadjusted and adjusted for multiple testing.</summary>
+    Public Structure StudyPair
+        Public CoefficientSet As AnalysisModels.MLObsType
+        Public Difference, Adjusted As LSMeanType
+    End Structure
+
+    ''' <summary>A term of the least-squares means report: its variables, rows (1 To NumLevels) and pairs.</summary>
+    Public Structure Study : Implements ICloneable
+        Public Name As String
+        Public Kind As GroupKind
+        Public NumVars, NumLevels As Integer
+        Public VarIds(), VarNos(), RefIndexes() As Integer
+        Public Rows() As StudyRow
+        Public NumPairs As Integer
+        Public Pairs() As StudyPair
+
+        ''' <summary>Appends a row with its label, level values and level indexes.</summary>
+        Public Sub AddRow(ByVal label As String, ByVal values() As Object, ByVal levels() As Integer)
+            NumLevels += 1
+            ReDim Preserve Rows(NumLevels)
+            Rows(NumLevels).LsMean.Label = label
+            Rows(NumLevels).LevelValues = values
+            Rows(NumLevels).LevelIndexes = levels
+        End Sub
+
+        Public Function Clone() As Object Implements ICloneable.Clone
+            Dim copy As Study = Me
+            If Rows IsNot Nothing Then copy.Rows = CType(Rows.Clone(), StudyRow())
+            If Pairs IsNot Nothing Then copy.Pairs = CType(Pairs.Clone(), StudyPair())
+            Return copy
+        End Function
+    End Structure
+
+    ''' <summary>The terms of the least-squares means report and the comparisons asked for.</summary>
+    Public Structure StudyGroup
+        Public NumTerms As Integer
+        Public Terms() As Study
+        Public HasInteractions As Boolean
+        Public CovariateMeans(), CovariateValues() As Double
+        Public NumNumericInModel, NumCategoricalInModel As Integer
+        Public NumericInModel(), CategoricalInModel() As Integer
+        Public RunPairwise, MaxPairwiseVars, RunControl As Integer
+        Public PairwiseMethod As MultipleTestMethod
+        Public ControlMethod As GroupMode
+        Public ControlAlternative As ZENDEZO.Enums._AlternativeHypo
+
+        ''' <summary>Removes every term.</summary>
+        Public Sub Clear()
+            NumTerms = 0
+            ReDim Terms(0)
+            HasInteractions = False
+        End Sub
+
+        ''' <summary>Appends a term with no rows yet.</summary>
+        Public Sub AddTerm(ByVal name As String, ByVal kind As GroupKind, ByVal numVars As Integer, ByVal varIds() As Integer, ByVal varNos() As Integer, ByVal refIndexes() As Integer)
+            NumTerms += 1
+            ReDim Preserve Terms(NumTerms)
+            With Terms(NumTerms)
+                .Name = name
+                .Kind = kind
+                .NumVars = numVars
+                If varIds IsNot Nothing Then .VarIds = CType(varIds.Clone(), Integer())
+                If varNos IsNot Nothing Then .VarNos = CType(varNos.Clone(), Integer())
+                If refIndexes IsNot Nothing Then .RefIndexes = CType(refIndexes.Clone(), Integer())
+                .NumLevels = 0
+                ReDim .Rows(0)
+            End With
+        End Sub
     End Structure
 
     ''' <summary>One knot of a density trace.</summary>

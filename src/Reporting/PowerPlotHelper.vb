@@ -7,7 +7,7 @@ Namespace Reporting
         ''' value, and gives test 5 the t critical value. When P0 &lt;= 0 the bounds are left as
         ''' they were, and every ZCrit becomes 0 because zCrit and tCrit keep their default.
         ''' </summary>
-        Public Sub SetCriticalValues(ByRef prop As PassProp1Types.PASSProp1aType, ByRef accept As PassProp1Types.PassProp1TypeAccept)
+        Public Sub SetCriticalValues(ByRef prop As Distributions.PASSProp1aType, ByRef accept As Distributions.PassProp1TypeAccept)
 
             Dim tCrit As Double
             Dim zCrit As Double
@@ -314,7 +314,7 @@ Namespace Reporting
         ''' path reads R0, R01, R02 and ZCrit, so SetCriticalValues must have run first with the
         ''' same N, P0 and Alpha.
         ''' </summary>
-        Public Sub ComputeProportionPower(ByRef prop As PassProp1Types.PASSProp1aType, ByRef accept As PassProp1Types.PassProp1TypeAccept)
+        Public Sub ComputeProportionPower(ByRef prop As Distributions.PASSProp1aType, ByRef accept As Distributions.PassProp1TypeAccept)
 
             Dim done As Integer
             Dim varpo As Double, varp As Double
@@ -1193,7 +1193,7 @@ Namespace Reporting
         ''' or the legend when shown), and T2 lists the remaining parameter values and the test
         ''' name. T joins them with with1 between.
         ''' </summary>
-        Public Sub BuildPassPlotLabels(ByVal JX As Integer, ByRef sp As PassProp1Types.SpInParmsPass, ByRef PlotTypePass As Reporting2.PassPlotTypePASS)
+        Public Sub BuildPassPlotLabels(ByVal JX As Integer, ByRef sp As Distributions.SpInParmsTypePASS, ByRef PlotTypePass As Reporting2.PassPlotTypePASS)
 
             Dim starty As String
             Dim pretitle1 As String
@@ -1715,7 +1715,7 @@ Namespace Reporting
         ''' and ratios end in Ct.S1. One or two tails add TailStr, and the axis labels come from
         ''' LabelIdStr.
         ''' </summary>
-        Public Sub BuildPassIdLabels(ByVal i As Integer, ByRef sp As PassProp1Types.SpInParmsPass, ByRef PlotTypePass As Reporting2.PassPlotTypePASS)
+        Public Sub BuildPassIdLabels(ByVal i As Integer, ByRef sp As Distributions.SpInParmsTypePASS, ByRef PlotTypePass As Reporting2.PassPlotTypePASS)
 
             Dim rat As Double
             Dim lsample As Integer
