@@ -302,6 +302,8 @@ Module LogLinearModels
         Public Rows() As StudyRow
         Public NumPairs As Integer
         Public Pairs() As StudyPair
+        Public NumControls As Integer
+        Public Controls() As StudyPair
 
         ''' <summary>Appends a row with its label, level values and level indexes.</summary>
         Public Sub AddRow(ByVal label As String, ByVal values() As Object, ByVal levels() As Integer)
@@ -316,6 +318,7 @@ Module LogLinearModels
             Dim copy As Study = Me
             If Rows IsNot Nothing Then copy.Rows = CType(Rows.Clone(), StudyRow())
             If Pairs IsNot Nothing Then copy.Pairs = CType(Pairs.Clone(), StudyPair())
+            If Controls IsNot Nothing Then copy.Controls = CType(Controls.Clone(), StudyPair())
             Return copy
         End Function
     End Structure

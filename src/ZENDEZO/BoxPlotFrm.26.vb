@@ -10,19 +10,19 @@ Partial Public Class BoxPlotFrm
 
             ' Only the selected button keeps TabStop, so Tab enters the button list at the current
             ' page.
-            If CType(d, ButtonOrange) Is _orangeButton Then ' Already selected. Save code by just exiting.
+            If CType(d, ButtonOrange) Is _activeOrangeButton Then ' Already selected. Save code by just exiting.
                 Exit Sub
             End If
 
             'toggle selection change...
-            _orangeButton.IsSelected = False
-            _orangeButton.TabStop = False
+            _activeOrangeButton.IsSelected = False
+            _activeOrangeButton.TabStop = False
 
             CType(d, ButtonOrange).TabStop = True
             CType(d, ButtonOrange).IsSelected = True
 
             'save selected for tracking...
-            _orangeButton = CType(d, ButtonOrange)
+            _activeOrangeButton = CType(d, ButtonOrange)
             ' ProcessCmdKey steps Up and Down from this index. If d is not in _buttons it is -1,
             ' and Down then starts from the first button.
             _selectedIndex = Array.IndexOf(_buttons, d)
@@ -31,7 +31,7 @@ Partial Public Class BoxPlotFrm
             Dim ctlNum As Integer
 
             ' A button and its page are paired by the number parsed from their names.
-            btnNum = Reporting.SeriesModule.ParseIntegerField(_orangeButton.Name)
+            btnNum = Reporting.SeriesModule.ParseIntegerField(_activeOrangeButton.Name)
 
             ' Only the first control whose number matches is enabled and brought to front. The
             ' next loop disables every other control.
@@ -63,7 +63,7 @@ Partial Public Class BoxPlotFrm
         If keyData = Keys.Up Or keyData = Keys.Down Then
             ' Arrow keys only move the page selection while the selected button has focus.
             ' Otherwise they go to the base handler.
-            Dim blnPanelHasFocus As Boolean = _orangeButton.Focused
+            Dim blnPanelHasFocus As Boolean = _activeOrangeButton.Focused
 
             If blnPanelHasFocus Then
                 Select Case keyData

@@ -196,7 +196,7 @@ Partial Public NotInheritable Class BoxPlotFrm
     End Sub
 
     Private Sub OnGraphicsInfoClick(sender As Object, e As System.EventArgs) Handles Me.Shown
-        _orangeButton.Focus()
+        _activeOrangeButton.Focus()
 
         AppHost.Forms.InformationFrm.SetShowingDlgVars(InputData.SPL.GraphicsInitType, Me)
 

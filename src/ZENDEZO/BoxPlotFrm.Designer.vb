@@ -5,7 +5,7 @@ Partial Class BoxPlotFrm
     'Required by the Windows Form Designer
     Private _components As System.ComponentModel.IContainer
 
-    Private _orangeButton As RenlevoControls.ButtonOrange = New RenlevoControls.ButtonOrange()
+    Private _activeOrangeButton As RenlevoControls.ButtonOrange = New RenlevoControls.ButtonOrange()
     Private _deleteMetaFile As Boolean = False
     Private _dataLimitsChanged As Integer = 0
     Private _isReady As Boolean = False

@@ -61,22 +61,22 @@ Partial Public NotInheritable Class ContourPlotFrm
 
     ''' <summary>
     ''' The synthetic calls from the arrow keys pass MouseButtons.Left so that they get past this
-    ''' check. _orangeButton must already be set before the first call.
+    ''' check. _activeOrangeButton must already be set before the first call.
     ''' </summary>
     Private Sub OnButtonMouseDown(d As Object, e As MouseEventArgs)
         Dim b As Integer
         If e.Button = MouseButtons.Left Then
             Dim btn As ButtonOrange = CType(d, ButtonOrange)
             ' Clicking the button that is already selected changes nothing.
-            If Not btn Is _orangeButton Then
-                _orangeButton.IsSelected = False
+            If Not btn Is _activeOrangeButton Then
+                _activeOrangeButton.IsSelected = False
                 ' Only the selected button keeps a tab stop, so Tab enters the button column at
                 ' the current choice.
-                _orangeButton.TabStop = False
+                _activeOrangeButton.TabStop = False
                 btn.TabStop = True
                 btn.IsSelected = True
-                _orangeButton = btn
-                b = Reporting.SeriesModule.ParseIntegerField(_orangeButton.Name)
+                _activeOrangeButton = btn
+                b = Reporting.SeriesModule.ParseIntegerField(_activeOrangeButton.Name)
                 ' The first control whose name has the same number is enabled and brought to the
                 ' front. The second loop then disables every control with a different number.
                 For Each q As Control In Me.SecondBlueBorderPanel.Controls
@@ -105,7 +105,7 @@ Partial Public NotInheritable Class ContourPlotFrm
         If (keyData = Keys.Up Or keyData = Keys.Down) Then
             ' Arrow keys are handled here only while the selected button has focus. Otherwise they
             ' fall through to the base handling.
-            If _orangeButton.Focused Then
+            If _activeOrangeButton.Focused Then
 
                 Select Case keyData
                     Case Keys.Up
@@ -116,10 +116,10 @@ Partial Public NotInheritable Class ContourPlotFrm
                         For Each button As Control In Me.NcPanel.Controls
 
                             'Not a certain button
-                            If Not button Is _orangeButton And button.Visible AndAlso TypeOf button Is ButtonOrange Then
+                            If Not button Is _activeOrangeButton And button.Visible AndAlso TypeOf button Is ButtonOrange Then
 
                                 'Within a buttonheight above the selected control
-                                If Not button.Bottom > _orangeButton.Top And button.Bottom >= _orangeButton.Top - Me.GetHeadingLineOne().Height Then
+                                If Not button.Bottom > _activeOrangeButton.Top And button.Bottom >= _activeOrangeButton.Top - Me.GetHeadingLineOne().Height Then
                                     Call OnButtonMouseDown(button, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
                                     Dim bu As Boolean = button.Focus
                                     Exit For
@@ -131,10 +131,10 @@ Partial Public NotInheritable Class ContourPlotFrm
                         For Each button As Control In Me.NcPanel.Controls
 
                             'Not a certain button
-                            If Not button Is _orangeButton And button.Visible AndAlso TypeOf button Is ButtonOrange Then
+                            If Not button Is _activeOrangeButton And button.Visible AndAlso TypeOf button Is ButtonOrange Then
 
                                 'Within a buttonheight below the selected control
-                                If Not button.Top < _orangeButton.Bottom And button.Top <= _orangeButton.Bottom + Me.GetHeadingLineOne().Height Then
+                                If Not button.Top < _activeOrangeButton.Bottom And button.Top <= _activeOrangeButton.Bottom + Me.GetHeadingLineOne().Height Then
                                     Call OnButtonMouseDown(button, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
                                     Dim bu As Boolean = button.Focus
                                     Exit For

@@ -17,7 +17,7 @@ Partial Public NotInheritable Class ContourPlotFrm
 
 	End Sub
 
-	Dim _orangeButton As New ButtonOrange
+	Dim _activeOrangeButton As New ButtonOrange
 	Dim FormType As Integer = 41
     Dim _boolSetting2 As Boolean = False
     Dim _dataLimitsChanged As Int32 = 0

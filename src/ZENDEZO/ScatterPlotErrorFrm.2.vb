@@ -5,7 +5,7 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class ScatterPlotErrorFrm
     Inherits System.Windows.Forms.Form
 #Region "Windows Form Designer generated code [DO NOT EDIT]"
-    Private _orangeButton As RenlevoControls.ButtonOrange = New RenlevoControls.ButtonOrange()
+    Private _activeOrangeButton As RenlevoControls.ButtonOrange = New RenlevoControls.ButtonOrange()
 
     <System.Diagnostics.DebuggerNonUserCode()> Protected Overloads Overrides Sub Dispose(ByVal Disposing As Boolean)
         Try

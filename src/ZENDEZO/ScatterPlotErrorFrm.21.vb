@@ -23,17 +23,17 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 
             ' Clicking the row that is already selected changes nothing, so the panel shown below
             ' stays as it is.
-            If vButton Is _orangeButton Then
+            If vButton Is _activeOrangeButton Then
             Else
-                _orangeButton.IsSelected = False
+                _activeOrangeButton.IsSelected = False
                 ' Only the selected row is a tab stop, so Tab enters and leaves the list as a
                 ' single stop and the arrow keys move within it.
-                _orangeButton.TabStop = False
+                _activeOrangeButton.TabStop = False
                 vButton.TabStop = True
                 vButton.IsSelected = True
 
-                _orangeButton = vButton
-                vSelectedNumber = SeriesModule.ParseIntegerField(_orangeButton.Name)
+                _activeOrangeButton = vButton
+                vSelectedNumber = SeriesModule.ParseIntegerField(_activeOrangeButton.Name)
 
                 ' Panels are matched to rows by the number parsed from their names. Only the first
                 ' matching panel is enabled and brought to the front.
@@ -72,19 +72,19 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 
             Dim vNextButton As System.Windows.Forms.Control
 
-            If _orangeButton.Focused Then
+            If _activeOrangeButton.Focused Then
 
                 Select Case keyData
 
                     Case System.Windows.Forms.Keys.Up
                         For Each vNextButton In GetContentPanel().Controls
-                            If Not vNextButton Is _orangeButton And vNextButton.Visible Then
+                            If Not vNextButton Is _activeOrangeButton And vNextButton.Visible Then
                                 If TypeOf vNextButton Is RenlevoControls.ButtonOrange Then
                                     ' A row counts as directly above only if its bottom lies
                                     ' within one frame line's height of the current top. For
                                     ' example, with Top 100 and a line height of 4, the bottom
                                     ' must be between 96 and 100.
-                                    If vNextButton.Bottom <= _orangeButton.Top And vNextButton.Bottom >= _orangeButton.Top - GetFrameLine().Height Then
+                                    If vNextButton.Bottom <= _activeOrangeButton.Top And vNextButton.Bottom >= _activeOrangeButton.Top - GetFrameLine().Height Then
                                         'The next button is right above the current button
                                         SelectButton(vNextButton, New MouseEventArgs(System.Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
                                         ' SelectButton does not move focus, so focus is set after
@@ -99,9 +99,9 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 
                     Case System.Windows.Forms.Keys.Down
                         For Each vNextButton In GetContentPanel().Controls
-                            If Not vNextButton Is _orangeButton And vNextButton.Visible Then
+                            If Not vNextButton Is _activeOrangeButton And vNextButton.Visible Then
                                 If TypeOf vNextButton Is RenlevoControls.ButtonOrange Then
-                                    If vNextButton.Top >= _orangeButton.Bottom And vNextButton.Top <= _orangeButton.Bottom + GetFrameLine().Height Then
+                                    If vNextButton.Top >= _activeOrangeButton.Bottom And vNextButton.Top <= _activeOrangeButton.Bottom + GetFrameLine().Height Then
                                         'The next button is right below the current button
                                         SelectButton(vNextButton, New MouseEventArgs(System.Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
                                         vNextButton.Focus()
