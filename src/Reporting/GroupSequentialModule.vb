@@ -428,7 +428,7 @@ Module GroupSequentialModule
         Dim AlternativeHypo As Integer     ' After Test() Run 1=Upper 2=Lower 3=Both
         Dim AlternativeHypoHold As Integer     ' Save Of AlternativeHypo
         Dim AltHypoStr As String ' Alternative Hypothesis String: Upper, Lower, Two-sided
-        Dim Breakdown As SpendingFnType    '  Spending Function For Effective Upper Boundary
+        Dim BE As SpendingFnType    '  Spending Function For Effective Upper Boundary
         Dim BH As SpendingFnType    '  Spending Function For Effective Lower Boundary
         Dim BFE As SpendingFnType    '  Spending Function For Futures Upper Boundary
         Dim BFH As SpendingFnType    '  Spending Function For Futures Lower Boundary
@@ -447,7 +447,7 @@ Module GroupSequentialModule
         Dim dfData As Double        ' Degrees Of Freedom(Data)
         Dim iDelRptId As Integer
         Dim Diff As Double        ' Difference Of Means In User Level Terms
-        Dim DifferenceStats As MeanType         ' Difference Of Means In User Terms
+        Dim Dif As MeanType         ' Difference Of Means In User Terms
         Dim Drift As Double        ' Drift (Standarized Effect) Size (Standarized)
         Dim DeltaCI() As Double        ' Array Of Delta Values(Standarized)
         Dim DeltaCI2() As Double         ' 2nd CI Delta
@@ -471,8 +471,8 @@ Module GroupSequentialModule
         Dim LT As EqualVarianceType   ' Prob Levels For Equal Variance Test
         Dim Look1 As Integer()     ' Number Of Patients In Group 1 For Each Look
         Dim Look2 As Integer()     ' Number Of Patients In Group 2 For Each Look
-        Dim GroupOne As MeanType         ' Structure Containing Measurement1 Outputs
-        Dim GroupTwo As MeanType         ' Structure Containing Measurement2 Outputs
+        Dim M1 As MeanType         ' Structure Containing Measurement1 Outputs
+        Dim M2 As MeanType         ' Structure Containing Measurement2 Outputs
         Dim Mean1Design As Double       ' H0 Valand
         Dim Mean2Design As Double        ' H0 Value
         Dim MW As MannWhitneytype           ' Mann-Whitney Test Results
@@ -542,7 +542,7 @@ Module GroupSequentialModule
                 s.AlternativeHypo = .AlternativeHypo
                 s.AlternativeHypoHold = .AlternativeHypoHold
                 s.AltHypoStr = .AltHypoStr
-                s.Breakdown = CType(.Breakdown.Clone, SpendingFnType)   ' Spending Function For Effective Upper Boundary
+                s.BE = CType(.BE.Clone, SpendingFnType)   ' Spending Function For Effective Upper Boundary
                 s.BH = CType(.BH.Clone, SpendingFnType)   ' Spending Function For Effective Lower Boundary
                 s.BFE = CType(.BFE.Clone, SpendingFnType)  ' Spending Function For Futures Upper Boundary
                 s.BFH = CType(.BFH.Clone, SpendingFnType)  ' Spending Function For Futures Lower Boundary
@@ -567,7 +567,7 @@ Module GroupSequentialModule
                 s.NumDels = .NumDels
                 s.Diff = .Diff  ' Difference Of Means In User Level Terms
                 s.Drift = .Drift  ' Drift (Standarized Effect) Size (Standarized)
-                s.DifferenceStats = CType(.DifferenceStats.Clone, MeanType) ' Difference Of Means In User Terms
+                s.Dif = CType(.Dif.Clone, MeanType) ' Difference Of Means In User Terms
                 If Not .EventCount1 Is Nothing Then s.EventCount1 = CType(.EventCount1.Clone, Double()) ' Selected Limbs
                 If Not .EventCount2 Is Nothing Then s.EventCount2 = CType(.EventCount2.Clone, Double()) ' Selected Limbs
                 If Not .FinalN1 Is Nothing Then s.FinalN1 = CType(.FinalN1.Clone, Double()) ' Interpolated Final Ns
@@ -584,8 +584,8 @@ Module GroupSequentialModule
                 s.LT = CType(.LT.Clone, EqualVarianceType)   ' Prob Levels For Equal Variance Test
                 If Not .Look1 Is Nothing Then s.Look1 = CType(.Look1.Clone, Integer()) ' Number Of Patients In Group 1 For Each Look
                 If Not .Look2 Is Nothing Then s.Look2 = CType(.Look2.Clone, Integer()) ' Number Of Patients In Group 2 For Each Look
-                s.GroupOne = CType(.GroupOne.Clone, MeanType) ' Structure Containing Measurement1 Outputs
-                s.GroupTwo = CType(.GroupTwo.Clone, MeanType) ' Structure Containing Measurement2 Outputs
+                s.M1 = CType(.M1.Clone, MeanType) ' Structure Containing Measurement1 Outputs
+                s.M2 = CType(.M2.Clone, MeanType) ' Structure Containing Measurement2 Outputs
                 s.Mean1Design = .Mean1Design ' H0 Valand
                 s.Mean2Design = .Mean2Design ' H0 Value
                 s.MW = CType(.MW.Clone, MannWhitneytype)   ' Mann-Whitney Test Results
@@ -654,6 +654,24 @@ Module GroupSequentialModule
             End With
         End Function
 
+        ''' <summary>CumulativePower, under the name most callers use.</summary>
+        Public Property CPwr As Double()
+            Get
+                Return CumulativePower
+            End Get
+            Set(value As Double())
+                CumulativePower = value
+            End Set
+        End Property
+        ''' <summary>PeakPower, under the name most callers use.</summary>
+        Public Property PPwr As Double
+            Get
+                Return PeakPower
+            End Get
+            Set(value As Double)
+                PeakPower = value
+            End Set
+        End Property
     End Structure
 
     <StructLayout(LayoutKind.Sequential), Serializable()>
@@ -699,6 +717,15 @@ Module GroupSequentialModule
             x.ZTest = ZTest
             Return x
         End Function
+        ''' <summary>SampleSize, under the name most callers use.</summary>
+        Public Property N As Double
+            Get
+                Return SampleSize
+            End Get
+            Set(value As Double)
+                SampleSize = value
+            End Set
+        End Property
     End Structure
 
     <StructLayout(LayoutKind.Sequential), Serializable()>

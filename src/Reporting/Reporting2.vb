@@ -377,13 +377,13 @@ Module Reporting2
         Dim PictureSizeFlag As Integer
         Dim TitleRuler As RulerType
         Dim SkipBlankLine As Integer
-        Dim TitleBlock As PageTitleType
+        Dim Ptt As PageTitleType
         Dim FirstTopTitle As Integer
         Dim FirstSectionTitle As Integer
         Dim AutoReport As AutoReportModule.AutoReportType
 
         ''' <summary>
-        ''' TitleRuler, TitleBlock and AutoReport go through their own Clone, so any arrays inside
+        ''' TitleRuler, Ptt and AutoReport go through their own Clone, so any arrays inside
         ''' them are not shared with the source. Color is a structure and WmfName an immutable
         ''' string, so plain assignment copies them fully.
         ''' </summary>
@@ -406,7 +406,7 @@ Module Reporting2
             Y.PictureSizeFlag = Me.PictureSizeFlag
             Y.TitleRuler = CType(Me.TitleRuler.Clone, RulerType)
             Y.SkipBlankLine = Me.SkipBlankLine
-            Y.TitleBlock = CType(Me.TitleBlock.Clone, PageTitleType)
+            Y.Ptt = CType(Me.Ptt.Clone, PageTitleType)
             Y.FirstTopTitle = Me.FirstTopTitle
             Y.FirstSectionTitle = Me.FirstSectionTitle
             Y.AutoReport = CType(Me.AutoReport.Clone, AutoReportModule.AutoReportType)
@@ -972,6 +972,15 @@ Module Reporting2
         Dim WaterMark As String
         Dim LblCaptionOut As String
 
+        ''' <summary>Values, under the name most callers use.</summary>
+        Public Property V As Object()
+            Get
+                Return Values
+            End Get
+            Set(value As Object())
+                Values = value
+            End Set
+        End Property
     End Structure
     <Serializable()> _
     Structure PassChartTitlesType
