@@ -55,8 +55,15 @@ Module OutputModes
         Public Allocation(), Allocations() As Double
         Public Assigned() As Integer
         Public Order() As Integer
+        Public Iterations As Integer
         Public MaxImbalance() As Double
         Public Imbalance(,) As Double
+
+        ''' <summary>Starts the assignment over: no subject counted in any arm.</summary>
+        Public Sub ResetCounts()
+            If ArmCounts IsNot Nothing Then Array.Clear(ArmCounts, 0, ArmCounts.Length)
+            Count = 0
+        End Sub
 
         Public Function Clone() As Object Implements ICloneable.Clone
             Dim copy As SampleGroup = Me
@@ -71,6 +78,14 @@ Module OutputModes
             If Assigned IsNot Nothing Then copy.Assigned = CType(Assigned.Clone(), Integer())
             Return copy
         End Function
+    End Structure
+
+    ''' <summary>The subject total a stratum aims at (bvar), its share of the whole and its tag.</summary>
+    <Serializable()>
+    Public Structure StratumTarget
+        Public bvar As Integer
+        Public ratio As Double
+        Public tag As String
     End Structure
 
     ''' <summary>One run of a randomization or listing: its method, groups, strata and report options.</summary>
@@ -93,6 +108,12 @@ Module OutputModes
         Public ShowProbabilities, ShowRowLabel, ShowRowLabels, ShowRowNumber, ShowRowNumbers As Integer
         Public ShowSizes, ShowStartRows, ShowStrata, ShowValues, ShowWeights As Integer
         Public ShowSecondary, ShowGroupLabel, ShowRowIds As Integer
+        Public UniqueLabels, UseSeparator, UseShortLabel As Integer
+        Public StrataCount, clusterCount As Integer
+        Public Total As Double
+        Public StratumCodes(), StratumLabels(), StratumNames(), StratumDescriptions() As String
+        Public StratumProportions(), WeightedSizes(), Weights() As Double
+        Public pk() As StratumTarget
 
         ''' <summary>Makes room for count strata (1 To count).</summary>
         Public Sub SetStrataCount(ByVal count As Integer)
