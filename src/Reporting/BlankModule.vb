@@ -620,6 +620,42 @@ Partial Public Structure MetaType
             Me.YAxisIndex = 0
         End If
     End Sub
+    ''' <summary>XAxisIndex, under the name most callers use.</summary>
+    Public Property iX As Integer
+        Get
+            Return XAxisIndex
+        End Get
+        Set(value As Integer)
+            XAxisIndex = value
+        End Set
+    End Property
+    ''' <summary>YAxisIndex, under the name most callers use.</summary>
+    Public Property iY As Integer
+        Get
+            Return YAxisIndex
+        End Get
+        Set(value As Integer)
+            YAxisIndex = value
+        End Set
+    End Property
+    ''' <summary>LowGroup, under the name most callers use.</summary>
+    Public Property LoGrp As Integer
+        Get
+            Return LowGroup
+        End Get
+        Set(value As Integer)
+            LowGroup = value
+        End Set
+    End Property
+    ''' <summary>HighGroup, under the name most callers use.</summary>
+    Public Property HiGrp As Integer
+        Get
+            Return HighGroup
+        End Get
+        Set(value As Integer)
+            HighGroup = value
+        End Set
+    End Property
 End Structure
 
 <Serializable()> Public Structure PatternStructure

@@ -217,6 +217,35 @@ Partial Module LegendStructures
                     IndexY = 0
             End Select
         End Sub
+		Public NumGroupsCalc As Integer
+		Public BackgroundFrameAddEnds As LineAddEndsType
+		''' <summary>PointCount, under the name most callers use.</summary>
+		Public Property N As Integer
+		    Get
+		        Return PointCount
+		    End Get
+		    Set(value As Integer)
+		        PointCount = value
+		    End Set
+		End Property
+		''' <summary>IndexX, under the name most callers use.</summary>
+		Public Property iX As Integer
+		    Get
+		        Return IndexX
+		    End Get
+		    Set(value As Integer)
+		        IndexX = value
+		    End Set
+		End Property
+		''' <summary>IndexY, under the name most callers use.</summary>
+		Public Property iY As Integer
+		    Get
+		        Return IndexY
+		    End Get
+		    Set(value As Integer)
+		        IndexY = value
+		    End Set
+		End Property
     End Structure
 
 	<Serializable>

@@ -47,6 +47,104 @@ Module RegressionMatrices
 		Dim PredictorMatrix As Double(,)
 		Dim PredictorInverse As Double(,)
 
+		''' <summary>The short names most callers use for the matrices above.</summary>
+		Public Property A As Double(,)
+			Get
+				Return DataMatrix
+			End Get
+			Set(value As Double(,))
+				DataMatrix = value
+			End Set
+		End Property
+		Public Property AX As Double(,)
+			Get
+				Return ScaledMatrix
+			End Get
+			Set(value As Double(,))
+				ScaledMatrix = value
+			End Set
+		End Property
+		Public Property Axx As Double(,)
+			Get
+				Return CrossProduct
+			End Get
+			Set(value As Double(,))
+				CrossProduct = value
+			End Set
+		End Property
+		Public Property AxxEv As Double()
+			Get
+				Return CrossProductEigenvalues
+			End Get
+			Set(value As Double())
+				CrossProductEigenvalues = value
+			End Set
+		End Property
+		Public Property AxxEvC As Double(,)
+			Get
+				Return CrossProductEigenvectors
+			End Get
+			Set(value As Double(,))
+				CrossProductEigenvectors = value
+			End Set
+		End Property
+		Public Property C As Double(,)
+			Get
+				Return ConstraintMatrix
+			End Get
+			Set(value As Double(,))
+				ConstraintMatrix = value
+			End Set
+		End Property
+		Public Property Iss As Double()
+			Get
+				Return IncSeqSS
+			End Get
+			Set(value As Double())
+				IncSeqSS = value
+			End Set
+		End Property
+		Public Property Smpr2 As Double()
+			Get
+				Return SamplePartialR2
+			End Get
+			Set(value As Double())
+				SamplePartialR2 = value
+			End Set
+		End Property
+		Public Property Sqr2 As Double()
+			Get
+				Return SquaredR2
+			End Get
+			Set(value As Double())
+				SquaredR2 = value
+			End Set
+		End Property
+		Public Property vif As Double()
+			Get
+				Return VarianceInflation
+			End Get
+			Set(value As Double())
+				VarianceInflation = value
+			End Set
+		End Property
+		Public Property XX As Double(,)
+			Get
+				Return PredictorMatrix
+			End Get
+			Set(value As Double(,))
+				PredictorMatrix = value
+			End Set
+		End Property
+		Public Property XXI As Double(,)
+			Get
+				Return PredictorInverse
+			End Get
+			Set(value As Double(,))
+				PredictorInverse = value
+			End Set
+		End Property
+
 		''' <summary>
 		''' Clone returns a boxed Object. Under Option Strict Off it converts back to MRMatType
 		''' implicitly on assignment.
