@@ -360,6 +360,14 @@ Module LogLinearModels
         End Sub
     End Structure
 
+    ''' <summary>A term record the normality and meta-analysis parts declare; no member of it is read.</summary>
+    Public Class MTermType
+    End Class
+
+    ''' <summary>A column record the normality and meta-analysis parts declare; no member of it is read.</summary>
+    Public Class ColumnRecord
+    End Class
+
     ''' <summary>One knot of a density trace.</summary>
     Public Structure DataCell
         Public knot, sdens, Value, Density As Double
