@@ -191,11 +191,11 @@ Partial Module ColorPalette
     Public Structure ReportSection
         Dim Data As BinGroup
         Dim Scale As Double
-        Dim Items() As ModelTypes2.DataCell
+        Dim Items() As LogLinearModels.DataCell
         Dim Title As String
         Dim Subtitle As String
         Dim Margin As Double
-        Dim Notes() As ModelTypes2.DataCell
+        Dim Notes() As LogLinearModels.DataCell
         Dim Height As Double
         Dim Padding As Double
         Dim Layout As CurveData

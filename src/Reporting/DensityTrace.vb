@@ -5,7 +5,7 @@ Module DensityTrace
     ''' and mode on trace. Arrays are read from index 1, and order(1..lastObs) must list
     ''' observations by ascending value.
     ''' </summary>
-    Public Sub ComputeDensity(ByRef lastObs As Integer, ByRef values() As Double, ByRef order() As Integer, ByRef cells() As ModelTypes2.DataCell, ByRef trace As LegendStructures.DensityTraceType, ByRef mode As Double)
+    Public Sub ComputeDensity(ByRef lastObs As Integer, ByRef values() As Double, ByRef order() As Integer, ByRef cells() As LogLinearModels.DataCell, ByRef trace As LegendStructures.DensityTraceType, ByRef mode As Double)
 
 REM ****************************************************************************
 REM * Computes average shifted histogram density-display

@@ -4,7 +4,7 @@ Option Explicit On
 Namespace Reporting
 Partial Module HypothesisReport
 
-    Public Sub BuildProfileGrid(ByRef score As TslsDefinitions.P2ScoreType, ByRef state As ModelTypes2.GridSearchState, ByRef maxValues() As Double, ByRef pValues() As Double, ByVal panel As ZENDEZO.PanelFrm)
+    Public Sub BuildProfileGrid(ByRef score As TslsDefinitions.P2ScoreType, ByRef state As LogLinearModels.GridSearchState, ByRef maxValues() As Double, ByRef pValues() As Double, ByVal panel As ZENDEZO.PanelFrm)
 
         Dim stepSize As Double
         Dim index As Integer

@@ -363,5 +363,31 @@ Partial Module LegendDrawing
       Clone = TempBoxPlotParmsStructure
     End Function
   End Structure
+
+  ''' <summary>
+  ''' The error bars of the groups of a box or violin plot: per group the center (Mean), SD, SE,
+  ''' the low and high ends and whether each end is missing, with the settings that choose them.
+  ''' </summary>
+  <Serializable()> Public Structure ErrorBarStructure
+    Public ShowErrorBar As Integer
+    Public CenterType, ErrorBarType, ErrorBarTypeMedian As Integer
+    Public Multiplier, CILevel, PercentileLow, PercentileHigh As Double
+    Public Line As LineGroupsStructure
+    Public Mean(), SD(), SE(), ErrLow(), ErrHigh() As Double
+    Public ErrLowMissing(), ErrHighMissing() As Boolean
+  End Structure
+
+  ''' <summary>The settings of the density trace drawn for each group of a violin plot.</summary>
+  <Serializable()> Public Structure DensityParmsStructure
+    Public Version, Active As Integer
+    Public NumCalcPoints As Integer
+    Public IntWidthMethod As Integer
+    Public IntWidthPctRange As Double
+    Public SmoothMethod, Shape As Integer
+    Public PercentWidth As Double
+    Public ShowFill, ShowBorder As Integer
+    Public Border As LineType
+    Public Fill As FillStructure
+  End Structure
 End Module
 End Namespace

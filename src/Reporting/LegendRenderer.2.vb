@@ -14,7 +14,7 @@ Namespace Reporting
 		Public Sub DrawViolinPlot(ByRef Dat As ViolinPlotInStructure, ByRef Gr As ViolinPlotStructure, _
 										 ByRef BroadcastWorker As System.ComponentModel.BackgroundWorker)
 
-			Dim TraceCells(,) As ModelTypes2.DataCell
+			Dim TraceCells(,) As LogLinearModels.DataCell
 			Dim DensityTrace As LegendStructures.DensityTraceType
 			Dim FiveNumberSummary() As LegendStructures.FiveNumberSummaryType
 			Dim Seeds() As Integer

@@ -123,7 +123,7 @@ Namespace Reporting
         ''' position to the original row, which indexes XVal, HVal and LVal. FiveNum must already
         ''' hold at least NumGroupsActive + 1 entries.
         ''' </summary>
-        Public Sub ComputeGroupErrorBars(ByVal P As VBoxPlotParmsStructure, ByVal XVal() As Double, ByVal HVal() As Double, ByVal LVal() As Double, ByVal gVal() As Integer, ByVal gMember() As Integer, ByRef ErrBarInfo As LegendDrawing.ErrorBarStructure, ByRef FiveNum As LegendStructures.FiveNumberSummaryType())
+        Public Sub ComputeGroupErrorBars(ByVal P As LegendDrawing.BoxPlotParmsStructure, ByVal XVal() As Double, ByVal HVal() As Double, ByVal LVal() As Double, ByVal gVal() As Integer, ByVal gMember() As Integer, ByRef ErrBarInfo As LegendDrawing.ErrorBarStructure, ByRef FiveNum As LegendStructures.FiveNumberSummaryType())
 
             'Do not set ErrBarInfo.ShowErrorBar here, just the appropriate symbol for section charts
             'Sets Mean with HError and LError

@@ -14,7 +14,7 @@ Partial Friend Module LegendRenderer
 		Public Version As Integer
 		Public Axis() As LegendStructures.AxisParmsType
 		Public BD As LegendStructures.BoxDataType
-		Public Box As LegendRenderer.VBoxPlotParmsStructure
+		Public Box As LegendDrawing.BoxPlotParmsStructure
 		Public Density As LegendDrawing.DensityParmsStructure
 		Public DotPlot As LegendStructures.SymbolGroupsStructure
 		Public ErrBar As LegendDrawing.ErrorBarStructure

@@ -420,5 +420,20 @@ Partial Module LegendRenderer
 			End With
 		Next
 	End Sub
+
+    ''' <summary>The input of the violin plot dialog: the plot parameters, the data rows and the saved settings text.</summary>
+    <Serializable()>
+    Public Structure ViolinPlotInStructure : Implements ICloneable
+        Public SPL As SpInParmsType
+        Public XYData() As PlotArrayType
+        Public InString As String
+
+        Public Function Clone() As Object Implements ICloneable.Clone
+            Dim copy As ViolinPlotInStructure = Me
+            copy.SPL = CType(SPL.Clone, SpInParmsType)
+            If XYData IsNot Nothing Then copy.XYData = CType(XYData.Clone(), PlotArrayType())
+            Return copy
+        End Function
+    End Structure
 End Module
 End Namespace

@@ -529,7 +529,7 @@ Partial Module LegendStructures
       '            In Equal Area, whether to display max or densityY
       Dim XMax As Double
       Dim XMin As Double
-      Dim XY(,) As ModelTypes2.DataCell
+      Dim XY(,) As LogLinearModels.DataCell
 
       Friend Sub ParseDensityTrace(ByVal TempString As String)
          Dim Temps() As String
