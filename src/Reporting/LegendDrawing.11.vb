@@ -368,18 +368,40 @@ Partial Module LegendDrawing
   ''' The error bars of the groups of a box or violin plot: per group the center (Mean), SD, SE,
   ''' the low and high ends and whether each end is missing, with the settings that choose them.
   ''' </summary>
-  <Serializable()> Public Structure ErrorBarStructure
+  <Serializable()> Public Structure ErrorBarStructure : Implements ICloneable
+    Public CurrentVersion, Active As Integer
     Public ShowErrorBar As Integer
     Public CenterType, ErrorBarType, ErrorBarTypeMedian As Integer
     Public Multiplier, CILevel, PercentileLow, PercentileHigh As Double
+    Public LineDirection, LineSource As Integer
+    Public PercentWidth, CrossbarPercentWidth As Integer
+    Public ShowBorder, ShowCrossBar, ShowFill, ShowSymbol, ShowRawSymbol As Integer
+    Public ShowLine As Boolean
+    Public JitterRawData, RawDataPercentJitter As Integer
     Public Line As LineGroupsStructure
+    Public Border As LineType
+    Public Fill As FillStructure
+    Public Sym, RawSym As SymbolStructure
     Public Mean(), SD(), SE(), ErrLow(), ErrHigh() As Double
     Public ErrLowMissing(), ErrHighMissing() As Boolean
+
+    Public Function Clone() As Object Implements ICloneable.Clone
+      Dim copy As ErrorBarStructure = Me
+      If Mean IsNot Nothing Then copy.Mean = CType(Mean.Clone(), Double())
+      If SD IsNot Nothing Then copy.SD = CType(SD.Clone(), Double())
+      If SE IsNot Nothing Then copy.SE = CType(SE.Clone(), Double())
+      If ErrLow IsNot Nothing Then copy.ErrLow = CType(ErrLow.Clone(), Double())
+      If ErrHigh IsNot Nothing Then copy.ErrHigh = CType(ErrHigh.Clone(), Double())
+      If ErrLowMissing IsNot Nothing Then copy.ErrLowMissing = CType(ErrLowMissing.Clone(), Boolean())
+      If ErrHighMissing IsNot Nothing Then copy.ErrHighMissing = CType(ErrHighMissing.Clone(), Boolean())
+      Return copy
+    End Function
   End Structure
 
   ''' <summary>The settings of the density trace drawn for each group of a violin plot.</summary>
-  <Serializable()> Public Structure DensityParmsStructure
+  <Serializable()> Public Structure DensityParmsStructure : Implements ICloneable
     Public Version, Active As Integer
+    Public ShowDensity As Integer
     Public NumCalcPoints As Integer
     Public IntWidthMethod As Integer
     Public IntWidthPctRange As Double
@@ -388,6 +410,10 @@ Partial Module LegendDrawing
     Public ShowFill, ShowBorder As Integer
     Public Border As LineType
     Public Fill As FillStructure
+
+    Public Function Clone() As Object Implements ICloneable.Clone
+      Return Me
+    End Function
   End Structure
 End Module
 End Namespace
