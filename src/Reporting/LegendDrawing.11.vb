@@ -380,8 +380,8 @@ Partial Module LegendDrawing
     Public JitterRawData, RawDataPercentJitter As Integer
     Public Line As LineGroupsStructure
     Public Border As LineType
-    Public Fill As FillStructure
-    Public Sym, RawSym As SymbolStructure
+    Public Fill As FillGroupsStructure
+    Public Sym, RawSym As SymbolGroupsStructure
     Public Mean(), SD(), SE(), ErrLow(), ErrHigh() As Double
     Public ErrLowMissing(), ErrHighMissing() As Boolean
 
@@ -409,7 +409,7 @@ Partial Module LegendDrawing
     Public PercentWidth As Double
     Public ShowFill, ShowBorder As Integer
     Public Border As LineType
-    Public Fill As FillStructure
+    Public Fill As FillGroupsStructure
 
     Public Function Clone() As Object Implements ICloneable.Clone
       Return Me
