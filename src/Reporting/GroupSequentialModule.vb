@@ -654,24 +654,6 @@ Module GroupSequentialModule
             End With
         End Function
 
-        ''' <summary>CumulativePower, under the name most callers use.</summary>
-        Public Property CPwr As Double()
-            Get
-                Return CumulativePower
-            End Get
-            Set(value As Double())
-                CumulativePower = value
-            End Set
-        End Property
-        ''' <summary>PeakPower, under the name most callers use.</summary>
-        Public Property PPwr As Double
-            Get
-                Return PeakPower
-            End Get
-            Set(value As Double)
-                PeakPower = value
-            End Set
-        End Property
     End Structure
 
     <StructLayout(LayoutKind.Sequential), Serializable()>
@@ -717,15 +699,6 @@ Module GroupSequentialModule
             x.ZTest = ZTest
             Return x
         End Function
-        ''' <summary>SampleSize, under the name most callers use.</summary>
-        Public Property N As Double
-            Get
-                Return SampleSize
-            End Get
-            Set(value As Double)
-                SampleSize = value
-            End Set
-        End Property
     End Structure
 
     <StructLayout(LayoutKind.Sequential), Serializable()>

@@ -217,8 +217,6 @@ Partial Module LegendStructures
                     IndexY = 0
             End Select
         End Sub
-		Public NumGroupsCalc As Integer
-		Public BackgroundFrameAddEnds As LineAddEndsType
 		''' <summary>PointCount, under the name most callers use.</summary>
 		Public Property N As Integer
 		    Get

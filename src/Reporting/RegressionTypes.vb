@@ -292,60 +292,6 @@ Module RegressionTypes
       Public UpperRhoC2 As Double
       Public ZAlpha As Double
       Public ZAlpha2 As Double
-      ''' <summary>SampleCount, under the name most callers use.</summary>
-      Public Property N As Double
-          Get
-              Return SampleCount
-          End Get
-          Set(value As Double)
-              SampleCount = value
-          End Set
-      End Property
-      ''' <summary>NoIntercept, under the name most callers use.</summary>
-      Public Property NoInt As Integer
-          Get
-              Return NoIntercept
-          End Get
-          Set(value As Integer)
-              NoIntercept = value
-          End Set
-      End Property
-      ''' <summary>FormatX, under the name most callers use.</summary>
-      Public Property FmtX As String
-          Get
-              Return FormatX
-          End Get
-          Set(value As String)
-              FormatX = value
-          End Set
-      End Property
-      ''' <summary>FormatY, under the name most callers use.</summary>
-      Public Property FmtY As String
-          Get
-              Return FormatY
-          End Get
-          Set(value As String)
-              FormatY = value
-          End Set
-      End Property
-      ''' <summary>FormatStandardDeviation, under the name most callers use.</summary>
-      Public Property FmtStd As String
-          Get
-              Return FormatStandardDeviation
-          End Get
-          Set(value As String)
-              FormatStandardDeviation = value
-          End Set
-      End Property
-      ''' <summary>FormatStandardError, under the name most callers use.</summary>
-      Public Property FmtSE As String
-          Get
-              Return FormatStandardError
-          End Get
-          Set(value As String)
-              FormatStandardError = value
-          End Set
-      End Property
 
       ''' <summary>
       ''' Starts from New LinRegType, so any field not assigned below keeps its default value in the

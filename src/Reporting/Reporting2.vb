@@ -972,15 +972,6 @@ Module Reporting2
         Dim WaterMark As String
         Dim LblCaptionOut As String
 
-        ''' <summary>Values, under the name most callers use.</summary>
-        Public Property V As Object()
-            Get
-                Return Values
-            End Get
-            Set(value As Object())
-                Values = value
-            End Set
-        End Property
     End Structure
     <Serializable()> _
     Structure PassChartTitlesType
