@@ -112,17 +112,17 @@ Partial Public NotInheritable Class PanelFrm
                     ScatterPlotErrorFrm.Dispose()
                 Case Enums._FormType.PieChartFrm
                     Cursor.Current = Cursors.WaitCursor
-                    PieChartFrm.PlotContext.SPL.GraphicsInitType = 1
-                    PieChartFrm.PlotContext.InString = CStr(PanelObjects(Index).V(0))
+                    PieChartFrm.ChartInput.SpInParms.GraphicsInitType = 1
+                    PieChartFrm.ChartInput.InString = CStr(PanelObjects(Index).V(0))
                     Try
-                        PieChartFrm.PlotContext.SPL.PlotSubType = PanelObjects(Index).PlotSubType
-                        PieChartFrm.PlotContext.SPL.ShowRadiusPct = PanelObjects(Index).ShowRadiusPct
+                        PieChartFrm.ChartInput.SpInParms.PlotSubType = PanelObjects(Index).PlotSubType
+                        PieChartFrm.ChartInput.SpInParms.ShowRadiusPct = PanelObjects(Index).ShowRadiusPct
                         GlobalSettings.IsSelectionActive = ((PanelObjects(Index).EditPlotDuringRunIndex) > 0)
                         If GlobalSettings.IsSelectionActive Then GlobalSettings.IsPrinting = CType(PanelObjects(PanelObjects(Index).EditPlotDuringRunIndex).V(0), Boolean)
                         PieChartFrm.ShowDialog()
-                        If Not PieChartFrm.Cancelled Then
+                        If Not PieChartFrm._isDirty Then
                             If GlobalSettings.IsSelectionActive Then CType(Checkbox1(PanelObjects(Index).EditPlotDuringRunIndex), CheckBox).Checked = GlobalSettings.IsPrinting
-                            PanelObjects(Index).V(0) = PieChartFrm.PlotContext.InString
+                            PanelObjects(Index).V(0) = PieChartFrm.ChartInput.InString
                         End If
                     Catch
                     End Try
