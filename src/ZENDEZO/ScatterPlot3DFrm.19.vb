@@ -37,7 +37,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
         ' the chart as just drawn.
         AppHost.Forms.GetMetaDisplay3DForm().DisplayWidth = Plot.PlotWidth
         AppHost.Forms.GetMetaDisplay3DForm().DisplayHeight = Plot.PlotHeight
-        AppHost.Forms.GetMetaDisplay3DForm().get_ModeCheckBox().Checked = GetShowLegendCheckBox().Checked
+        AppHost.Forms.GetMetaDisplay3DForm().ModeCheckBox.Checked = GetShowLegendCheckBox().Checked
 	End Sub
 	
 	
