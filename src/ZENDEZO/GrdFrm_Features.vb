@@ -44,35 +44,35 @@ Partial Public NotInheritable Class GrdFrm
 		_favoritesMenuItems(1).Image = ImageResources.File_OpenLast
 
 		For Each Ctl In Menu_File.DropDownItems
-			AttachClickHandlers(Ctl, MenuHelpers.MenuClickKind.FileItems)
+			AttachClickHandlers(Ctl, MenuEvents.MenuClickKind.FileMenu)
 		Next Ctl
 
 		For Each Ctl In Menu_Edit.DropDownItems
-			AttachClickHandlers(Ctl, MenuHelpers.MenuClickKind.EditItems)
+			AttachClickHandlers(Ctl, MenuEvents.MenuClickKind.EditMenu)
 		Next Ctl
 
 		For Each Ctl In MenuItemOne.DropDownItems
-			AttachClickHandlers(Ctl, MenuHelpers.MenuClickKind.ViewItems)
+			AttachClickHandlers(Ctl, MenuEvents.MenuClickKind.DataMenu)
 		Next Ctl
 
 		For Each Ctl In MenuItem18.DropDownItems
-			AttachClickHandlers(Ctl, MenuHelpers.MenuClickKind.ToolsItems)
+			AttachClickHandlers(Ctl, MenuEvents.MenuClickKind.AnalysisMenu)
 		Next Ctl
 
 		For Each Ctl In ContextMenuMain.Items
-			AttachClickHandlers(Ctl, MenuHelpers.MenuClickKind.ContextItems)
+			AttachClickHandlers(Ctl, MenuEvents.MenuClickKind.ContextMenu)
 		Next Ctl
 
 		For Each Ctl In editContextMenu.Items
-			AttachClickHandlers(Ctl, MenuHelpers.MenuClickKind.ContextItems)
+			AttachClickHandlers(Ctl, MenuEvents.MenuClickKind.ContextMenu)
 		Next Ctl
 
 		For Each Ctl In VarInfoContextMenu.Items
-			AttachClickHandlers(Ctl, MenuHelpers.MenuClickKind.ContextItems)
+			AttachClickHandlers(Ctl, MenuEvents.MenuClickKind.ContextMenu)
 		Next Ctl
 
 		For Each Ctl In ContextMenu1.Items
-			AttachClickHandlers(Ctl, MenuHelpers.MenuClickKind.ContextItems)
+			AttachClickHandlers(Ctl, MenuEvents.MenuClickKind.ContextMenu)
 		Next Ctl
 
 		'load all the little menu selection boxes
@@ -84,7 +84,11 @@ Partial Public NotInheritable Class GrdFrm
 		Separator04.Visible = False
 
 		For Each Ctl In Menu_Help.DropDownItems
-			AttachClickHandlers(Ctl, MenuHelpers.MenuClickKind.HelpItems)
+			AttachClickHandlers(Ctl, MenuEvents.MenuClickKind.HelpMenu)
+		Next Ctl
+		' The shared help items go to HelpMenuHandlers, which tells them apart by Name.
+		For Each Ctl In New ToolStripItem() {Menu_Help_MoreHelp_QuickStart, Menu_Help_MoreHelp_References, Menu_Help_LicenseKey, Menu_Help_PurchaseInfo, Menu_Help_Citation, GetMenuItem10(), Menu_Help_Support, Menu_Help_Updates, Menu_Help_About, GetMenuItem11(), GetMenuItem9(), GetMenuItem7(), GetMenuItem8(), Menu_Help_DemoVideo, Menu_Help_FeaturesVideo, GetMenuItem6(), GetMenuItem103(), GetMenuItem112(), GetMenuItem123(), GetMenuItem132(), GetMenuItem143(), GetMenuItem152(), GetMenuItem16(), GetMenuItem17()}
+			AddHandler Ctl.Click, AddressOf HelpMenuHandlers.OnHelpMenuItemClick
 		Next Ctl
 
 		' These two items are shown only under the Test licence kind.

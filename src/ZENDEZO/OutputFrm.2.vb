@@ -126,6 +126,7 @@ Partial Public NotInheritable Class OutputFrm
         ' Each call adds one more handler, so this method must run only once per form or the help
         ' click fires repeatedly.
         AddHandler Menu_Help_OutputHelp.Click, AddressOf HandleHelpMenuClick
+        AddHandler MenuItemThree2.Click, AddressOf HelpMenuHandlers.OnHelpMenuItemClick
 
     End Sub
     Private Sub OnRecentFilesOpening(ByVal sender As Object, ByVal eventArgs As System.EventArgs)

@@ -197,6 +197,10 @@ Partial Public NotInheritable Class PanelFrm
         AddHandler Menu_Help_ThisProc.Click, AddressOf OnHelpMenuClick
         AddHandler Menu_Help_Videos_ThisProcVideo.Click, AddressOf OnHelpMenuClick
         AddHandler Menu_Help_ProcWindow.Click, AddressOf OnHelpMenuClick
+        ' The shared help items go to HelpMenuHandlers, which tells them apart by Name.
+        For Each item As ToolStripMenuItem In New ToolStripMenuItem() {Menu_Help_MoreHelp_QuickStart, Menu_Help_MoreHelp_References, Menu_Help_LicenseKey, Menu_Help_PurchaseInfo, Menu_Help_Citation, Menu_Help_Support, Menu_Help_Updates, Menu_Help_About, GetMenuItem9(), GetMenuItem7(), GetMenuItem8(), Menu_Help_DemoVideo, Menu_Help_FeaturesVideo, GetExamplesMenuItem(), GetChartsMenuItem(), GetTablesMenuItem(), GetFormulasMenuItem(), GetDataImportMenuItem(), GetScriptingMenuItem(), GetMacrosMenuItem()}
+            AddHandler item.Click, AddressOf HelpMenuHandlers.OnHelpMenuItemClick
+        Next
 
         Menu_Help_PurchaseInfo.Visible = Not GlobalSettings.CurrentProjectInfo.IsLicensed
         Menu_Help_DemoVideo.Visible = Not GlobalSettings.CurrentProjectInfo.IsLicensed
