@@ -62,7 +62,7 @@ Namespace Reporting
                 ' The loaded flag is cleared only for the duration of ApplyGroupLayout and is set
                 ' True afterwards, whatever its previous value.
                 AppHost.ActiveDataFactory.GetActiveForm().GrdFrmLoadedFlag = False
-                AppHost.ActiveDataFactory.GetVariablesForm().ApplyGroupLayout(_layout)
+                AppHost.Forms.GetSpreadUnStackDataForm().ApplyGroupLayout(_layout)
                 AppHost.ActiveDataFactory.GetActiveForm().GrdFrmLoadedFlag = True
                 If _layout.Mode = AppEnums.SelectionMode2.Extended Then
                     ' Rebuilt from the layout as it stands after ApplyGroupLayout. Because this

@@ -273,6 +273,85 @@ Handler:
 #End Region
 
     ''' <summary>
+    ''' Writes the unstacked columns that Params describes, the unstack counterpart of
+    ''' SpreadStackDataFrm.WriteStackedCells. Each source column is split into Level columns:
+    ''' Single takes consecutive blocks of Depth rows, Multiple deals the rows out in turn and
+    ''' Extended takes the rows whose group columns hold break j's values (Cells(k, j)). Data
+    ''' columns are numbered from RowCount as InsertRangeUndoAction names them, and the Gap label
+    ''' columns from Padding on list the distinct labels of the source rows in each output row.
+    ''' Params is ByRef: Depth is replaced by the rows actually written.
+    ''' </summary>
+    Friend Sub ApplyGroupLayout(ByRef Params As AppEnums.GroupLayout)
+        Dim Sheet As FarPoint.Win.Spread.SheetView = AppHost.Forms.GetGrdForm().Sheet
+        Dim MaxRows As Integer = CInt(SpecialFunctions.MeasureWidth(Params.Depth, Params.Priority))
+        Dim LastLabel As Integer = CInt(SpecialFunctions.MeasureWidth(Params.Gap - 1, 0))
+        Dim Breaks(LastLabel, MaxRows) As Integer
+        Dim Rng(LastLabel, MaxRows, Params.Level * Params.StartRow + 1) As Object
+        Dim NumMissingByte(Params.Gap) As Values.ValueType
+        Dim Written As Integer
+
+        If (Params.StartRow <= 0) Or (Params.Offset <= 0) Then Exit Sub
+        AppHost.Forms.GetGrdForm().EnsureRowCapacity(MaxRows, 1000)
+        For J As Integer = 1 To Params.Gap
+            NumMissingByte(J).VarNo = Params.Widths(J)
+        Next J
+
+        For I As Integer = 1 To Params.StartRow
+            For J As Integer = 1 To Params.Level
+                Dim VarIndex As Integer
+                Select Case Params.Alignment
+                    Case AppEnums.Toggle.Cleared
+                        VarIndex = Params.Level * (I - 1) + J
+                    Case AppEnums.Toggle.Selected
+                        VarIndex = Params.StartRow * (J - 1) + I
+                End Select
+                Dim CurrentRow As Integer = 0
+                For Row As Integer = 1 To Params.Indexes(I)
+                    Dim Take As Boolean
+                    Select Case Params.Mode
+                        Case AppEnums.SelectionMode2.Single
+                            Take = ((Row - 1) \ Params.Depth + 1 = J)
+                        Case AppEnums.SelectionMode2.Multiple
+                            Take = ((Row - 1) Mod Params.Level + 1 = J)
+                        Case AppEnums.SelectionMode2.Extended
+                            Take = True
+                            For K As Integer = 1 To Params.GroupCount
+                                If CStr(If(ProcDataHelpers.GetCellValue(Sheet, Row, Params.GroupIndexes(K)), "")) <> CStr(Params.Cells(K, J)) Then Take = False
+                            Next K
+                    End Select
+                    If Take Then
+                        Dim MySourceData As Object = ProcDataHelpers.GetCellValue(Sheet, Row, Params.SelectedRows(I))
+                        ' With IsLocked set, empty cells are skipped without using up a row.
+                        If (MySourceData IsNot Nothing) Or Not Params.IsLocked Then
+                            CurrentRow += 1
+                            ProcDataHelpers.WriteCellValue(Sheet, CurrentRow, Params.RowCount + VarIndex - 1, MySourceData)
+                            FillCombinations(Row, CurrentRow, GlobalSettings.FirstRowIndex, Breaks, Rng, Params, NumMissingByte)
+                        End If
+                    End If
+                Next Row
+                ' Cells below this column's last value are cleared, down to the deepest column.
+                If CurrentRow < MaxRows Then ProcDataHelpers.ClearSheetRange(Sheet, CurrentRow, Params.RowCount + VarIndex - 2, MaxRows - CurrentRow, 1, False)
+                Written = CInt(SpecialFunctions.MeasureWidth(Written, CurrentRow))
+            Next J
+        Next I
+
+        ' A label cell holds its one value, or the distinct values of its row joined in a list.
+        For J As Integer = 1 To Params.Gap
+            For Row As Integer = 1 To Written
+                Dim Label As String = ""
+                For K As Integer = 1 To Breaks(J - 1, Row)
+                    Label &= If(K > 1, StringTable.ReadString(193492), "") & CStr(Rng(J - 1, Row, K))
+                Next K
+                ProcDataHelpers.WriteCellValue(Sheet, Row, Params.Padding + J - 1, If(Breaks(J - 1, Row) = 1, Rng(J - 1, Row, 1), Label))
+            Next Row
+        Next J
+
+        ' Depth now holds the real row count, and old cells below it in the destination are cleared.
+        Params.Depth = Written
+        ProcDataHelpers.ClearSheetRange(Sheet, Written, Params.Offset - 1, CInt(SpecialFunctions.MeasureWidth(Params.Limit, MaxRows)), Params.Margin, True)
+    End Sub
+
+    ''' <summary>
     ''' For one row, adds each label column value not yet seen to Rng(J - 1, Col, ...) and counts it
     ''' in Breaks(J - 1, Col). Values are 1-based, so Rng's third dimension must exceed the largest
     ''' possible count.
