@@ -51,16 +51,16 @@ Partial Public Class BoxPlotFrm
                     Case RadioButtonFive.Name
                         _boxPlot.Legend.Inside = 0
                         _boxPlot.Legend.Position = 11
-                    Case GetRadioButtonSlot40().Name
+                    Case RadioButtonSlot40.Name
                         _boxPlot.Legend.Inside = 0
                         _boxPlot.Legend.Position = 13
-                    Case GetRadioButtonSlot38().Name
+                    Case RadioButtonSlot38.Name
                         _boxPlot.Legend.Inside = 0
                         _boxPlot.Legend.Position = 14
-                    Case GetRadioButtonSlot36().Name
+                    Case RadioButtonSlot36.Name
                         _boxPlot.Legend.Inside = 0
                         _boxPlot.Legend.Position = 15
-                    Case GetRadioButtonSlot34().Name
+                    Case RadioButtonSlot34.Name
                         _boxPlot.Legend.Inside = 0
                         _boxPlot.Legend.Position = 16
                     ' Inside = 1 uses only Positions 0 to 5, 7, 10 and 12. Position 12 is reached
@@ -104,62 +104,62 @@ Partial Public Class BoxPlotFrm
         If _isReady Then
             If CType(d, RadioButton).Checked Then
                 Select Case CType(d, RadioButton).Name
-                    Case GetRadioButtonSlot2().Name
+                    Case RadioButtonSlot2.Name
                         _boxPlot.Density.IntWidthMethod = 0
                         ' The spin box only applies to interval width method 1, so it is disabled
                         ' for method 0.
                         GetSpinBoxSlot3().Enabled = False
-                    Case GetRadioButtonSlot1().Name
+                    Case RadioButtonSlot1.Name
                         _boxPlot.Density.IntWidthMethod = 1
                         GetSpinBoxSlot3().Enabled = True
-                    Case GetRadioButtonNC8().Name
+                    Case RadioButtonNC8.Name
                         _boxPlot.PlotData.Orientation = 1
                         ' ApplyAxisLayout must follow the Orientation write so the axes match the
                         ' new value.
                         _boxPlot.ApplyAxisLayout()
-                    Case GetRadioButtonNC10().Name
+                    Case RadioButtonNC10.Name
                         _boxPlot.PlotData.Orientation = 0
                         _boxPlot.ApplyAxisLayout()
-                    Case GetRadioButton02().Name
+                    Case RadioButton02.Name
                         _boxPlot.Box.FenceType = 0
                         ' Exactly one of Panel06 and Panel07 is visible, depending on the fence
                         ' type.
                         GetPanel07().Visible = False
                         GetPanel06().Visible = True
-                    Case GetRadioButton01().Name
+                    Case RadioButton01.Name
                         _boxPlot.Box.FenceType = 1
                         GetPanel06().Visible = False
                         GetPanel07().Visible = True
-                    Case GetRadioButtonNC2().Name
+                    Case RadioButtonNC2.Name
                         ' For each source below, 1 disables the matching button and 0 enables it.
                         ' Side(0) and Side(1) each have their own buttons.
                         _boxPlot.Box.SourceMedian = 1
                         GetButton03().Enabled = False
-                    Case GetRadioButtonNC1().Name
+                    Case RadioButtonNC1.Name
                         _boxPlot.Box.SourceMedian = 0
                         GetButton03().Enabled = True
-                    Case GetRadioButton06().Name
+                    Case RadioButton06.Name
                         _boxPlot.Box.Side(0).SourceWhisker = 1
                         GetButton07().Enabled = False
-                    Case GetRadioButton05().Name
+                    Case RadioButton05.Name
                         _boxPlot.Box.Side(0).SourceWhisker = 0
                         GetButton07().Enabled = True
-                    Case GetRadioButton04().Name
+                    Case RadioButton04.Name
                         _boxPlot.Box.Side(1).SourceWhisker = 1
                         GetButton09().Enabled = False
-                    Case GetRadioButton03().Name
+                    Case RadioButton03.Name
                         _boxPlot.Box.Side(1).SourceWhisker = 0
                         GetButton09().Enabled = True
-                    Case GetRadioButton10().Name
+                    Case RadioButton10.Name
                         _boxPlot.Box.Side(0).SourceCrossbar = 1
                         GetButton112().Enabled = False
-                    Case GetRadioButton09().Name
+                    Case RadioButton09.Name
                         _boxPlot.Box.Side(0).SourceCrossbar = 0
                         GetButton112().Enabled = True
-                    Case GetRadioButton08().Name
+                    Case RadioButton08.Name
                         _boxPlot.Box.Side(1).SourceCrossbar = 1
                         GetButton10().Enabled = False
-                    Case GetRadioButton07().Name
+                    Case RadioButton07.Name
                         _boxPlot.Box.Side(1).SourceCrossbar = 0
                         GetButton10().Enabled = True
                     Case GetRadioButton3().Name
@@ -169,21 +169,21 @@ Partial Public Class BoxPlotFrm
                     Case GetRadioButton1().Name
                         _boxPlot.ErrBar.LineSource = Enums._ParentCustom.Custom
                         GetButtonControl44().Enabled = True
-                    Case GetRadioButton5().Name
+                    Case RadioButton5.Name
                         ' The three bin choices leave _boxPlot unchanged here and all go through
                         ' ApplyBinType.
                         ApplyBinType()
-                    Case GetRadioButton9().Name
+                    Case RadioButton9.Name
                         ApplyBinType()
-                    Case GetRadioButton7().Name
+                    Case RadioButton7.Name
                         ApplyBinType()
-                    Case GetRadioButtonControl2().Name
+                    Case RadioButtonControl2.Name
                         ' Either exclusion choice sets _dataLimitsChanged to 1, and nothing here
                         ' sets it back. Custom = 1 enables PanelControl7.
                         _boxPlot.Ex.Custom = 0
                         _dataLimitsChanged = 1
                         GetPanelControl7().Enabled = False
-                    Case GetRadioButtonControl1().Name
+                    Case RadioButtonControl1.Name
                         _boxPlot.Ex.Custom = 1
                         _dataLimitsChanged = 1
                         GetPanelControl7().Enabled = True

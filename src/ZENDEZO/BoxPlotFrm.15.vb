@@ -42,49 +42,49 @@ Namespace ZENDEZO
             With _boxPlot.Legend.GLab(TempGroup)
                 If D = False Then
                     .Show = 0
-                    Me.GetPanelSlot43.Enabled = False
+                    PanelSlot43.Enabled = False
                 Else
                     .Show = 1
-                    Me.GetPanelSlot43.Enabled = True
+                    PanelSlot43.Enabled = True
                 End If
                 If .CustomFont = 0 Then
-                    Me.GetCheckBox07.Checked = False
+                    CheckBox07.Checked = False
                 Else
-                    Me.GetCheckBox07.Checked = True
+                    CheckBox07.Checked = True
                 End If
                 If .CustomLabel = 0 Then
-                    Me.GetCheckBox05.Checked = False
+                    CheckBox05.Checked = False
                 Else
-                    Me.GetCheckBox05.Checked = True
+                    CheckBox05.Checked = True
                 End If
                 If .CustomLayout = 0 Then
-                    Me.GetCheckBox062.Checked = False
+                    CheckBox062.Checked = False
                 Else
-                    Me.GetCheckBox062.Checked = True
+                    CheckBox062.Checked = True
                 End If
                 If .CustomTitle = 0 Then
-                    Me.GetCheckBoxSlot52.Checked = False
+                    CheckBoxSlot52.Checked = False
                 Else
-                    Me.GetCheckBoxSlot52.Checked = True
+                    CheckBoxSlot52.Checked = True
                 End If
                 If .CustomSize = 0 Then
-                    Me.GetCheckBox04.Checked = False
+                    CheckBox04.Checked = False
                 Else
-                    Me.GetCheckBox04.Checked = True
+                    CheckBox04.Checked = True
                 End If
                 If .NewColumn = 0 Then
-                    Me.GetCheckBoxSlot54.Checked = False
+                    CheckBoxSlot54.Checked = False
                 Else
-                    Me.GetCheckBoxSlot54.Checked = True
+                    CheckBoxSlot54.Checked = True
                 End If
                 If .ShowVertSpace = 0 Then
-                    Me.GetCheckBoxSlot53.Checked = False
+                    CheckBoxSlot53.Checked = False
                 Else
-                    Me.GetCheckBoxSlot53.Checked = True
+                    CheckBoxSlot53.Checked = True
                 End If
                 Me.GetTextBoxSlot47.Text = .TxT.Text
-                Me.GetTextBoxSlot51.Text = .title.Text
-                Me.GetSpinBox022.Value = CDec(.SymbolSize)
+                TextBoxSlot51.Text = .title.Text
+                SpinBox022.Value = CDec(.SymbolSize)
                 Me.GetSpinBoxSlot44.Value = CDec(.VerticalSpace)
             End With
             
@@ -139,18 +139,18 @@ Namespace ZENDEZO
                     ' Active is only read here: the panel follows the stored state, and the list's
                     ' check state is not written back in this handler.
                     If .Active = 0 Then
-                        Me.GetPanelSlot9.Enabled = False
+                        PanelSlot9.Enabled = False
                     Else
-                        Me.GetPanelSlot9.Enabled = True
+                        PanelSlot9.Enabled = True
                     End If
                     Me.GetTextBoxSlot11.Text = .text
                     ' Location, rotation and shifts are kept per layout type. Only the values for
                     ' the comment's current LayType are shown and edited.
-                    Me.GetTextBoxSlot13.Text = .LocationV(.LayType)
-                    Me.GetTextBoxSlot12.Text = .LocationH(.LayType)
-                    Me.GetSpinBoxSlot14.Value = CDec(.Rotation(.LayType))
-                    Me.GetSpinBoxSlot162.Value = CDec(.ShiftV(.LayType))
-                    Me.GetSpinBoxSlot17.Value = CDec(.ShiftH(.LayType))
+                    TextBoxSlot13.Text = .LocationV(.LayType)
+                    TextBoxSlot12.Text = .LocationH(.LayType)
+                    SpinBoxSlot14.Value = CDec(.Rotation(.LayType))
+                    SpinBoxSlot162.Value = CDec(.ShiftV(.LayType))
+                    SpinBoxSlot17.Value = CDec(.ShiftH(.LayType))
                     
                     RunBackgroundUpdate()
                     
@@ -236,7 +236,7 @@ Namespace ZENDEZO
                 ' TLab indexes start at 1 and TxT at 0, hence the "- 1". With one factor TxT holds
                 ' 4 entries, so TempGroup must be 1 to 4; otherwise it must be 1 to 8. Example:
                 ' TempGroup 3 reads TxT(2), "Column Label" or "Value".
-                ChartHelpers.FillComboFromDelimited(Me.GetComboBoxNC78, TxT(TempGroup - 1))
+                ChartHelpers.FillComboFromDelimited(ComboBoxNC78, TxT(TempGroup - 1))
                 
                 With _boxPlot.Legend.TLab(TempGroup)
                     ' The check state is written back to the model as Show 0 or 1 before the saved
@@ -255,30 +255,30 @@ Namespace ZENDEZO
                     ' Any non-zero value counts as ticked. The boxes only mirror the model here;
                     ' this handler writes nothing back except Show.
                     If .ShowByGroups = 0 Then
-                        Me.GetCheckBoxNC48.Checked = False
+                        CheckBoxNC48.Checked = False
                     Else
-                        Me.GetCheckBoxNC48.Checked = True
+                        CheckBoxNC48.Checked = True
                     End If
                     
                     If .CustomFont = 0 Then
-                        Me.GetCheckBoxNC88.Checked = False
+                        CheckBoxNC88.Checked = False
                     Else
-                        Me.GetCheckBoxNC88.Checked = True
+                        CheckBoxNC88.Checked = True
                     End If
                     If .CustomLayout = 0 Then
-                        Me.GetCheckBoxNC86.Checked = False
+                        CheckBoxNC86.Checked = False
                     Else
-                        Me.GetCheckBoxNC86.Checked = True
+                        CheckBoxNC86.Checked = True
                     End If
                     If .CustomWidth = 0 Then
-                        Me.GetCheckBoxNC84.Checked = False
+                        CheckBoxNC84.Checked = False
                     Else
-                        Me.GetCheckBoxNC84.Checked = True
+                        CheckBoxNC84.Checked = True
                     End If
                     If .CustomLength = 0 Then
-                        Me.GetCheckBoxNC82.Checked = False
+                        CheckBoxNC82.Checked = False
                     Else
-                        Me.GetCheckBoxNC82.Checked = True
+                        CheckBoxNC82.Checked = True
                     End If
                     If .CustomTitle = 0 Then
                         Me.HLabCustomTitle.Checked = False
@@ -287,26 +287,26 @@ Namespace ZENDEZO
                     End If
                     ' ShowSymbols and LabelOrder are used directly as list positions. They must
                     ' lie within the combo's item count.
-                    Me.GetComboBoxNC36.SelectedIndex = .ShowSymbols
-                    Me.GetComboBoxNC44.SelectedIndex = .LabelOrder
-                    Me.GetTextBoxNC40.Text = .CombiningText
+                    ComboBoxNC36.SelectedIndex = .ShowSymbols
+                    ComboBoxNC44.SelectedIndex = .LabelOrder
+                    TextBoxNC40.Text = .CombiningText
                     
-                    Me.GetComboBoxNC78.Text = .TxT.Text
+                    ComboBoxNC78.Text = .TxT.Text
                     
                     If .NewColumn = 0 Then
-                        Me.GetCheckBoxNC68.Checked = False
+                        CheckBoxNC68.Checked = False
                     Else
-                        Me.GetCheckBoxNC68.Checked = True
+                        CheckBoxNC68.Checked = True
                     End If
                     If .ShowVertSpace = 0 Then
-                        Me.GetCheckBoxNC66.Checked = False
+                        CheckBoxNC66.Checked = False
                     Else
-                        Me.GetCheckBoxNC66.Checked = True
+                        CheckBoxNC66.Checked = True
                     End If
                     
-                    Me.GetTextBoxNC60.Text = .title.Text
+                    TextBoxNC60.Text = .title.Text
                     
-                    Me.GetComboBoxNC78.Text = .TxT.Text
+                    ComboBoxNC78.Text = .TxT.Text
                     
                     Me.GetSpinBoxNC72.Value = CDec(.Width)
                     Me.GetSpinBoxNC70.Value = CDec(.Length)
@@ -349,62 +349,62 @@ Namespace ZENDEZO
                     End If
                     
                     If .ShowByGroups = 0 Then
-                        Me.GetCheckBoxControl56.Checked = False
+                        CheckBoxControl56.Checked = False
                     Else
-                        Me.GetCheckBoxControl56.Checked = True
+                        CheckBoxControl56.Checked = True
                     End If
                     If .CustomLabel = 0 Then
-                        Me.GetCheckBox5.Checked = False
+                        checkBox5.Checked = False
                     Else
-                        Me.GetCheckBox5.Checked = True
+                        checkBox5.Checked = True
                     End If
                     
                     If .CustomFont = 0 Then
-                        Me.GetCheckBoxControl84.Checked = False
+                        CheckBoxControl84.Checked = False
                     Else
-                        Me.GetCheckBoxControl84.Checked = True
+                        CheckBoxControl84.Checked = True
                     End If
                     
                     If .CustomLayout = 0 Then
-                        Me.GetCheckBoxControl82.Checked = False
+                        CheckBoxControl82.Checked = False
                     Else
-                        Me.GetCheckBoxControl82.Checked = True
+                        CheckBoxControl82.Checked = True
                     End If
                     
                     If .CustomSize = 0 Then
-                        Me.GetCheckBox16.Checked = False
+                        CheckBox16.Checked = False
                     Else
-                        Me.GetCheckBox16.Checked = True
+                        CheckBox16.Checked = True
                     End If
                     
                     If .NewColumn = 0 Then
-                        Me.GetCheckBoxControl76.Checked = False
+                        CheckBoxControl76.Checked = False
                     Else
-                        Me.GetCheckBoxControl76.Checked = True
+                        CheckBoxControl76.Checked = True
                     End If
                     
                     If .ShowVertSpace = 0 Then
-                        Me.GetCheckBoxControl74.Checked = False
+                        CheckBoxControl74.Checked = False
                     Else
-                        Me.GetCheckBoxControl74.Checked = True
+                        CheckBoxControl74.Checked = True
                     End If
                     
                     If .CustomTitle = 0 Then
-                        Me.GetCheckBoxControl70.Checked = False
+                        CheckBoxControl70.Checked = False
                     Else
-                        Me.GetCheckBoxControl70.Checked = True
+                        CheckBoxControl70.Checked = True
                     End If
                     
                     ' As in the TLab handler, ShowSymbols and LabelOrder must be valid item
                     ' positions in these combos.
-                    Me.GetComboBoxControl46.SelectedIndex = .ShowSymbols
-                    Me.GetComboBoxControl52.SelectedIndex = .LabelOrder
-                    Me.GetTextBoxControl48.Text = .CombiningText
+                    ComboBoxControl46.SelectedIndex = .ShowSymbols
+                    ComboBoxControl52.SelectedIndex = .LabelOrder
+                    TextBoxControl48.Text = .CombiningText
                     Me.GetTextBox1.Text = .TxT.Text
-                    Me.GetTextBoxControl68.Text = .title.Text
-                    Me.GetTextBoxControl68.Text = .title.Text
-                    Me.GetSpinBox3.Value = CDec(.SymbolSize)
-                    Me.GetSpinBoxControl72.Value = CDec(.VerticalSpace)
+                    TextBoxControl68.Text = .title.Text
+                    TextBoxControl68.Text = .title.Text
+                    SpinBox3.Value = CDec(.SymbolSize)
+                    SpinBoxControl72.Value = CDec(.VerticalSpace)
                     
                 End With
                 
@@ -418,11 +418,11 @@ Namespace ZENDEZO
             
             ' With the label and combo hidden, the remaining row is moved to the left edge at x =
             ' 5, 132 and 180 so no empty gap is left where they stood.
-            Me.GetLabelSlot94.Visible = False
+            LabelSlot94.Visible = False
             Me.GetComboBoxSlot92.Visible = False
-            Me.GetLabelSlot37.Left = CInt(5)
-            Me.GetSpinBoxSlot38.Left = CInt(132)
-            Me.GetLabelSlot36.Left = CInt(180)
+            LabelSlot37.Left = CInt(5)
+            SpinBoxSlot38.Left = CInt(132)
+            LabelSlot36.Left = CInt(180)
             
             ' The Tag strings are set here at run time; any code that reads them must match them
             ' exactly.
@@ -456,49 +456,49 @@ Namespace ZENDEZO
                     End If
                     
                     If .CustomFont = 0 Then
-                        Me.GetCheckBox28.Checked = False
+                        CheckBox28.Checked = False
                     Else
-                        Me.GetCheckBox28.Checked = True
+                        CheckBox28.Checked = True
                     End If
                     
                     If .CustomLayout = 0 Then
-                        Me.GetCheckBox27.Checked = False
+                        CheckBox27.Checked = False
                     Else
-                        Me.GetCheckBox27.Checked = True
+                        CheckBox27.Checked = True
                     End If
                     
                     If .CustomTitle = 0 Then
-                        Me.GetCheckBox20.Checked = False
+                        CheckBox20.Checked = False
                     Else
-                        Me.GetCheckBox20.Checked = True
+                        CheckBox20.Checked = True
                     End If
                     
                     If .CustomWidth = 0 Then
-                        Me.GetCheckBox262.Checked = False
+                        CheckBox262.Checked = False
                     Else
-                        Me.GetCheckBox262.Checked = True
+                        CheckBox262.Checked = True
                     End If
                     
                     If .CustomLength = 0 Then
-                        Me.GetCheckBox25.Checked = False
+                        CheckBox25.Checked = False
                     Else
-                        Me.GetCheckBox25.Checked = True
+                        CheckBox25.Checked = True
                     End If
                     
                     If .NewColumn = 0 Then
-                        Me.GetCheckBox22.Checked = False
+                        CheckBox22.Checked = False
                     Else
-                        Me.GetCheckBox22.Checked = True
+                        CheckBox22.Checked = True
                     End If
                     
                     If .ShowVertSpace = 0 Then
-                        Me.GetCheckBox21.Checked = False
+                        CheckBox21.Checked = False
                     Else
-                        Me.GetCheckBox21.Checked = True
+                        CheckBox21.Checked = True
                     End If
                     
-                    Me.GetTextBox23.Text = .TxT.Text
-                    Me.GetTextBox19.Text = .title.Text
+                    TextBox23.Text = .TxT.Text
+                    TextBox19.Text = .title.Text
                     Me.GetSpinBox13.Value = CDec(.Width)
                     Me.GetSpinBox122.Value = CDec(.Length)
                     Me.GetSpinBox11.Value = CDec(.VerticalSpace)

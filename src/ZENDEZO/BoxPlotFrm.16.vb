@@ -20,24 +20,24 @@ Partial Public NotInheritable Class BoxPlotFrm
                 GetPanel30().Enabled = True
             End If
             If _boxPlot.Legend.SLab(j).CustomFont = 0 Then
-                GetCheckBox48().Checked = False
+                CheckBox48.Checked = False
             Else
-                GetCheckBox48().Checked = True
+                CheckBox48.Checked = True
             End If
             If _boxPlot.Legend.SLab(j).CustomLayout = 0 Then
-                GetCheckBox47().Checked = False
+                CheckBox47.Checked = False
             Else
-                GetCheckBox47().Checked = True
+                CheckBox47.Checked = True
             End If
             If _boxPlot.Legend.SLab(j).CustomTitle = 0 Then
-                GetCheckBox38().Checked = False
+                CheckBox38.Checked = False
             Else
-                GetCheckBox38().Checked = True
+                CheckBox38.Checked = True
             End If
             If _boxPlot.Legend.SLab(j).CustomSize = 0 Then
-                GetCheckBox44().Checked = False
+                CheckBox44.Checked = False
             Else
-                GetCheckBox44().Checked = True
+                CheckBox44.Checked = True
             End If
             GetTextBox45().Text = _boxPlot.Legend.SLab(j).TxT.Text
             GetTextBox37().Text = _boxPlot.Legend.SLab(j).Title.Text
@@ -51,14 +51,14 @@ Partial Public NotInheritable Class BoxPlotFrm
             End If
 
             If _boxPlot.Legend.SLab(j).NewColumn = 0 Then
-                GetCheckBox40().Checked = False
+                CheckBox40.Checked = False
             Else
-                GetCheckBox40().Checked = True
+                CheckBox40.Checked = True
             End If
             If _boxPlot.Legend.SLab(j).ShowVertSpace = 0 Then
-                GetCheckBox39().Checked = False
+                CheckBox39.Checked = False
             Else
-                GetCheckBox39().Checked = True
+                CheckBox39.Checked = True
             End If
             GetSpinBox31().Value = _boxPlot.Legend.SLab(j).VerticalSpace
             ' Legend symbols are rebuilt only while outliers are not shown.
@@ -80,7 +80,7 @@ Partial Public NotInheritable Class BoxPlotFrm
             End If
             GetTextBoxSlot25().Text = .LocationX
             GetTextBoxSlot23().Text = .LocationY
-            PlotFormFactory.DrawSymbolImage(3, _boxPlot.ExtraSymbols.Group(IG), GetSplitButtonSlot29().Image)
+            PlotFormFactory.DrawSymbolImage(3, _boxPlot.ExtraSymbols.Group(IG), SplitButtonSlot29.Image)
         End With
     End Sub
 

@@ -19,34 +19,34 @@ Namespace ZENDEZO
 			' need 0 or more, while GapSubgroup accepts negatives down to -99. A value below its
 			' bound leaves the spin box showing what it held before this call.
 			If _boxPlot.GapAddedPlots >= 0 Then
-				GetSpinBoxControl18().Value = CDec(_boxPlot.GapAddedPlots)
+				SpinBoxControl18.Value = CDec(_boxPlot.GapAddedPlots)
 			End If
 			If _boxPlot.GapSubgroup >= -99 Then
-				GetSpinBoxNC4().Value = CDec(_boxPlot.GapSubgroup)
+				SpinBoxNC4.Value = CDec(_boxPlot.GapSubgroup)
 			End If
 			If _boxPlot.GapGroup >= 0 Then
-				GetSpinBoxNC3().Value = CDec(_boxPlot.GapGroup)
+				SpinBoxNC3.Value = CDec(_boxPlot.GapGroup)
 			End If
-			' Side(0) fills GetSpinBox04 and GetSpinBoxNC1, and Side(1) fills GetSpinBox03 and
-			' GetSpinBoxNC2. The numbers in the control names do not follow the side index.
-			GetSpinBox04().Value = CDec(_boxPlot.Box.Side(0).CrossbarTick)
-			GetSpinBox03().Value = CDec(_boxPlot.Box.Side(1).CrossbarTick)
-			GetSpinBoxNC1().Value = CDec(_boxPlot.Box.Side(0).CrossbarPct)
-			GetSpinBoxNC2().Value = CDec(_boxPlot.Box.Side(1).CrossbarPct)
-			' The inner fence percent goes to GetSpinBox02 and the outer one to GetSpinBox01. The
+			' Side(0) fills SpinBox04 and SpinBoxNC1, and Side(1) fills SpinBox03 and
+			' SpinBoxNC2. The numbers in the control names do not follow the side index.
+			SpinBox04.Value = CDec(_boxPlot.Box.Side(0).CrossbarTick)
+			SpinBox03.Value = CDec(_boxPlot.Box.Side(1).CrossbarTick)
+			SpinBoxNC1.Value = CDec(_boxPlot.Box.Side(0).CrossbarPct)
+			SpinBoxNC2.Value = CDec(_boxPlot.Box.Side(1).CrossbarPct)
+			' The inner fence percent goes to SpinBox02 and the outer one to SpinBox01. The
 			' inner and outer multipliers go to the whisker and width spin boxes. Go by these
 			' assignments rather than the control names.
-			GetSpinBox02().Value = CDec(_boxPlot.Box.PcntInnerFence)
-			GetSpinBox01().Value = CDec(_boxPlot.Box.PcntOuterFence)
-			get_WhiskerSpinBox().Value = CDec(_boxPlot.Box.MultInnerFence)
-			get_WidthSpinBox().Value = CDec(_boxPlot.Box.MultOuterFence)
+			SpinBox02.Value = CDec(_boxPlot.Box.PcntInnerFence)
+			SpinBox01.Value = CDec(_boxPlot.Box.PcntOuterFence)
+			WhiskerSpinBox.Value = CDec(_boxPlot.Box.MultInnerFence)
+			WidthSpinBox.Value = CDec(_boxPlot.Box.MultOuterFence)
 			' Fewer than 5 calculation points is never shown; the spin box gets 100 instead. A
 			' stored 3 displays as 100, while a stored 5 or 250 displays as it is. This line does
 			' not change _boxPlot.Density.NumCalcPoints.
 			If _boxPlot.Density.NumCalcPoints >= 5 Then
-				GetSpinBoxSlot2().Value = CDec(_boxPlot.Density.NumCalcPoints)
+				SpinBoxSlot2.Value = CDec(_boxPlot.Density.NumCalcPoints)
 			Else
-				GetSpinBoxSlot2().Value = 100
+				SpinBoxSlot2.Value = 100
 			End If
 			' The width percent is loaded whatever IntWidthMethod holds. The Select Case below
 			' only decides whether this spin box is enabled, which happens only for method 1.
@@ -57,50 +57,50 @@ Namespace ZENDEZO
 			' crossbar, line source, fence type, width method and orientation blocks that follow.
 			Select Case _boxPlot.Box.SourceMedian
 				Case 0
-					GetRadioButtonNC1().Checked = True
+					RadioButtonNC1.Checked = True
 					GetButton03().Enabled = True
 				Case 1
-					GetRadioButtonNC2().Checked = True
+					RadioButtonNC2.Checked = True
 					GetButton03().Enabled = False
 			End Select
 
-			' Side(0) uses GetButton07 with GetRadioButton05 and 06, and Side(1) below uses
-			' GetButton09 with GetRadioButton03 and 04. The edit button is enabled only when the
+			' Side(0) uses GetButton07 with RadioButton05 and 06, and Side(1) below uses
+			' GetButton09 with RadioButton03 and 04. The edit button is enabled only when the
 			' source is 0.
 			Select Case _boxPlot.Box.Side(0).SourceWhisker
 				Case 0
 					GetButton07().Enabled = True
-					GetRadioButton05().Checked = True
+					RadioButton05.Checked = True
 				Case 1
 					GetButton07().Enabled = False
-					GetRadioButton06().Checked = True
+					RadioButton06.Checked = True
 			End Select
 
 			Select Case _boxPlot.Box.Side(1).SourceWhisker
 				Case 0
 					GetButton09().Enabled = True
-					GetRadioButton03().Checked = True
+					RadioButton03.Checked = True
 				Case 1
 					GetButton09().Enabled = False
-					GetRadioButton04().Checked = True
+					RadioButton04.Checked = True
 			End Select
 
 			Select Case _boxPlot.Box.Side(0).SourceCrossbar
 				Case 0
 					GetButton112().Enabled = True
-					GetRadioButton09().Checked = True
+					RadioButton09.Checked = True
 				Case 1
 					GetButton112().Enabled = False
-					GetRadioButton10().Checked = True
+					RadioButton10.Checked = True
 			End Select
 
 			Select Case _boxPlot.Box.Side(1).SourceCrossbar
 				Case 0
 					GetButton10().Enabled = True
-					GetRadioButton07().Checked = True
+					RadioButton07.Checked = True
 				Case 1
 					GetButton10().Enabled = False
-					GetRadioButton08().Checked = True
+					RadioButton08.Checked = True
 			End Select
 
 			' The edit button is enabled for Custom and disabled for Parent. Any other LineSource
@@ -118,32 +118,32 @@ Namespace ZENDEZO
 			' fence spin boxes loaded above keep their values whichever panel is shown.
 			Select Case _boxPlot.Box.FenceType
 				Case 0
-					GetRadioButton02().Checked = True
+					RadioButton02.Checked = True
 					GetPanel06().Visible = True
 					GetPanel07().Visible = False
 				Case 1
-					GetRadioButton01().Checked = True
+					RadioButton01.Checked = True
 					GetPanel06().Visible = False
 					GetPanel07().Visible = True
 			End Select
 
 			Select Case _boxPlot.Density.IntWidthMethod
 				Case 0
-					GetRadioButtonSlot2().Checked = True
+					RadioButtonSlot2.Checked = True
 					GetSpinBoxSlot3().Enabled = False
 				Case 1
-					GetRadioButtonSlot1().Checked = True
+					RadioButtonSlot1.Checked = True
 					GetSpinBoxSlot3().Enabled = True
 			End Select
 
-			' Orientation 1 checks GetRadioButtonNC8 and 0 checks GetRadioButtonNC10. The cases
+			' Orientation 1 checks RadioButtonNC8 and 0 checks RadioButtonNC10. The cases
 			' are listed in the opposite order to the other blocks, so keep each value paired with
 			' its control when editing.
 			Select Case _boxPlot.PD.Orientation
 				Case 1
-					GetRadioButtonNC8().Checked = True
+					RadioButtonNC8.Checked = True
 				Case 0
-					GetRadioButtonNC10().Checked = True
+					RadioButtonNC10.Checked = True
 			End Select
 
 			' This runs before any Labs title text is copied into the combos below, so the combos
@@ -156,9 +156,9 @@ Namespace ZENDEZO
 			Dim entryDirectionItems, numColumnsItems, maxRefItems, minRefItems, crossesItems, gridLineItems As String
 			Dim shift As Integer
 
-			Dim chk As CheckBox = GetCheckBox4()
+			Dim chk As CheckBox = checkBox4
 			SetCheckBoxValue(chk, _boxPlot.Box.NumSections)
-			SetCheckBox4(DirectCast(chk, CheckBoxNC))
+			checkBox4 = DirectCast(chk, CheckBoxNC)
 
 			' Handlers are attached only while _isReady is False, so a repeat call does not attach
 			' each one again and fire it twice per event. This block comes after the spin box and
@@ -167,22 +167,22 @@ Namespace ZENDEZO
 			' attached, every assignment in this method can raise them, including those above this
 			' block.
 			If Not _isReady Then
-				AddHandler GetRadioButtonSlot2().CheckedChanged, AddressOf BoxPlotOptionChanged
-				AddHandler GetRadioButtonSlot1().CheckedChanged, AddressOf BoxPlotOptionChanged
-				AddHandler GetRadioButtonNC8().CheckedChanged, AddressOf BoxPlotOptionChanged
-				AddHandler GetRadioButtonNC10().CheckedChanged, AddressOf BoxPlotOptionChanged
-				AddHandler GetRadioButtonNC2().CheckedChanged, AddressOf BoxPlotOptionChanged
-				AddHandler GetRadioButtonNC1().CheckedChanged, AddressOf BoxPlotOptionChanged
-				AddHandler GetRadioButton06().CheckedChanged, AddressOf BoxPlotOptionChanged
-				AddHandler GetRadioButton05().CheckedChanged, AddressOf BoxPlotOptionChanged
-				AddHandler GetRadioButton04().CheckedChanged, AddressOf BoxPlotOptionChanged
-				AddHandler GetRadioButton03().CheckedChanged, AddressOf BoxPlotOptionChanged
-				AddHandler GetRadioButton10().CheckedChanged, AddressOf BoxPlotOptionChanged
-				AddHandler GetRadioButton09().CheckedChanged, AddressOf BoxPlotOptionChanged
-				AddHandler GetRadioButton08().CheckedChanged, AddressOf BoxPlotOptionChanged
-				AddHandler GetRadioButton07().CheckedChanged, AddressOf BoxPlotOptionChanged
-				AddHandler GetRadioButton02().CheckedChanged, AddressOf BoxPlotOptionChanged
-				AddHandler GetRadioButton01().CheckedChanged, AddressOf BoxPlotOptionChanged
+				AddHandler RadioButtonSlot2.CheckedChanged, AddressOf BoxPlotOptionChanged
+				AddHandler RadioButtonSlot1.CheckedChanged, AddressOf BoxPlotOptionChanged
+				AddHandler RadioButtonNC8.CheckedChanged, AddressOf BoxPlotOptionChanged
+				AddHandler RadioButtonNC10.CheckedChanged, AddressOf BoxPlotOptionChanged
+				AddHandler RadioButtonNC2.CheckedChanged, AddressOf BoxPlotOptionChanged
+				AddHandler RadioButtonNC1.CheckedChanged, AddressOf BoxPlotOptionChanged
+				AddHandler RadioButton06.CheckedChanged, AddressOf BoxPlotOptionChanged
+				AddHandler RadioButton05.CheckedChanged, AddressOf BoxPlotOptionChanged
+				AddHandler RadioButton04.CheckedChanged, AddressOf BoxPlotOptionChanged
+				AddHandler RadioButton03.CheckedChanged, AddressOf BoxPlotOptionChanged
+				AddHandler RadioButton10.CheckedChanged, AddressOf BoxPlotOptionChanged
+				AddHandler RadioButton09.CheckedChanged, AddressOf BoxPlotOptionChanged
+				AddHandler RadioButton08.CheckedChanged, AddressOf BoxPlotOptionChanged
+				AddHandler RadioButton07.CheckedChanged, AddressOf BoxPlotOptionChanged
+				AddHandler RadioButton02.CheckedChanged, AddressOf BoxPlotOptionChanged
+				AddHandler RadioButton01.CheckedChanged, AddressOf BoxPlotOptionChanged
 				AddHandler GetRadioButton3().CheckedChanged, AddressOf BoxPlotOptionChanged
 				AddHandler GetRadioButton1().CheckedChanged, AddressOf BoxPlotOptionChanged
 				AddHandler GetCheckedList3().SelectedIndexChanged, AddressOf OnSymbolSelectionChanged2
@@ -201,43 +201,43 @@ Namespace ZENDEZO
 				AddHandler GetCheckedList2().ItemCheck, AddressOf OnItemCheck
 				AddHandler GetCheckedList3().ItemCheck, AddressOf OnItemCheck
 				AddHandler GetCheckedList4().ItemCheck, AddressOf OnItemCheck
-				AddHandler get_ButtonNC().Click, AddressOf OnOptionButtonClick
-				AddHandler GetButton110().Click, AddressOf OnOptionButtonClick
-				AddHandler GetButtonSlot192().Click, AddressOf OnOptionButtonClick
-				AddHandler GetButton22().Click, AddressOf OnOptionButtonClick
-				AddHandler GetButtonSlot8().Click, AddressOf OnOptionButtonClick
-				AddHandler GetButton34().Click, AddressOf OnOptionButtonClick
-				AddHandler GetSpinBox04().ValueChanged, AddressOf OnParameterValueChanged
-				AddHandler GetSpinBox03().ValueChanged, AddressOf OnParameterValueChanged
-				AddHandler GetSpinBoxNC1().ValueChanged, AddressOf OnParameterValueChanged
-				AddHandler GetSpinBoxNC2().ValueChanged, AddressOf OnParameterValueChanged
-				AddHandler GetSpinBoxNC3().ValueChanged, AddressOf OnParameterValueChanged
-				AddHandler GetSpinBoxNC4().ValueChanged, AddressOf OnParameterValueChanged
-				AddHandler GetSpinBoxControl18().ValueChanged, AddressOf OnParameterValueChanged
-				AddHandler get_WhiskerSpinBox().ValueChanged, AddressOf OnParameterValueChanged
-				AddHandler get_WidthSpinBox().ValueChanged, AddressOf OnParameterValueChanged
-				AddHandler GetSpinBox02().ValueChanged, AddressOf OnParameterValueChanged
-				AddHandler GetSpinBox01().ValueChanged, AddressOf OnParameterValueChanged
-				AddHandler GetSpinBoxSlot2().ValueChanged, AddressOf OnParameterValueChanged
+				AddHandler ButtonNC.Click, AddressOf OnOptionButtonClick
+				AddHandler Button110.Click, AddressOf OnOptionButtonClick
+				AddHandler ButtonSlot192.Click, AddressOf OnOptionButtonClick
+				AddHandler Button22.Click, AddressOf OnOptionButtonClick
+				AddHandler ButtonSlot8.Click, AddressOf OnOptionButtonClick
+				AddHandler Button34.Click, AddressOf OnOptionButtonClick
+				AddHandler SpinBox04.ValueChanged, AddressOf OnParameterValueChanged
+				AddHandler SpinBox03.ValueChanged, AddressOf OnParameterValueChanged
+				AddHandler SpinBoxNC1.ValueChanged, AddressOf OnParameterValueChanged
+				AddHandler SpinBoxNC2.ValueChanged, AddressOf OnParameterValueChanged
+				AddHandler SpinBoxNC3.ValueChanged, AddressOf OnParameterValueChanged
+				AddHandler SpinBoxNC4.ValueChanged, AddressOf OnParameterValueChanged
+				AddHandler SpinBoxControl18.ValueChanged, AddressOf OnParameterValueChanged
+				AddHandler WhiskerSpinBox.ValueChanged, AddressOf OnParameterValueChanged
+				AddHandler WidthSpinBox.ValueChanged, AddressOf OnParameterValueChanged
+				AddHandler SpinBox02.ValueChanged, AddressOf OnParameterValueChanged
+				AddHandler SpinBox01.ValueChanged, AddressOf OnParameterValueChanged
+				AddHandler SpinBoxSlot2.ValueChanged, AddressOf OnParameterValueChanged
 				AddHandler GetSpinBoxSlot3().ValueChanged, AddressOf OnParameterValueChanged
 			End If
 
-			Dim radio1 As RadioButtonNC = GetRadioButton5()
-			Dim radio2 As RadioButtonNC = GetRadioButton9()
-			Dim radio3 As RadioButtonNC = GetRadioButton7()
+			Dim radio1 As RadioButtonNC = RadioButton5
+			Dim radio2 As RadioButtonNC = RadioButton9
+			Dim radio3 As RadioButtonNC = RadioButton7
 			' SelectRadioByIndex checks one of the three radios from HP.BinType. The three are
 			' then stored back in the reverse of the order they were fetched. ApplyBinType is
 			' called only later, after these radios hold their state.
 			SelectRadioByIndex(radio1, radio2, radio3, _boxPlot.HP.BinType)
-			SetRadioButton8(radio3)
-			SetRadioButton102(radio2)
-			SetRadioButton6(radio1)
+			RadioButton7 = radio3
+			RadioButton9 = radio2
+			RadioButton5 = radio1
 
-			chk = GetCheckBox063()
-			Dim ctl As Control = GetPanelNC62()
+			chk = CheckBox063
+			Dim ctl As Control = PanelNC62
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Labs.Title1(2).Active)
-			SetPanelNC6(DirectCast(ctl, PanelNC))
-			SetCheckBox06(DirectCast(chk, CheckBoxNC))
+			PanelNC62 = DirectCast(ctl, PanelNC)
+			CheckBox063 = DirectCast(chk, CheckBoxNC)
 
 			' G and G1 are the texts passed with the outer title combos. A single factor uses one
 			' pair of strings; any other NumFactors, including 0, uses the other pair.
@@ -260,294 +260,294 @@ Namespace ZENDEZO
 						G += Reporting.StringTable.ReadString(116572)
 						G1 += Reporting.StringTable.ReadString(116572)
 						PlotSubGroupLab = Reporting.StringTable.ReadString(116581) + PlotSubGroupLab
-						GetComboBox07().Tag = 494
-						GetComboBox06().Tag = 494
-						GetComboBox05().Tag = 494
-						GetComboBox04().Tag = 494
-						GetComboBox43().Tag = 494
-						GetComboBox40().Tag = 494
-						GetComboBox35().Tag = 494
-						GetComboBox32().Tag = 494
+						ComboBox07.Tag = 494
+						ComboBox06.Tag = 494
+						ComboBox05.Tag = 494
+						ComboBox04.Tag = 494
+						ComboBox43.Tag = 494
+						ComboBox40.Tag = 494
+						ComboBox35.Tag = 494
+						ComboBox32.Tag = 494
 				End Select
 			End If
 
-			Dim cbo As ComboBoxNC = GetComboBox07()
+			Dim cbo As ComboBoxNC = ComboBox07
 			' Title indexes 2 and 0 take G for Title1 and G1 for Title2. Indexes 3 and 1 take
 			' PlotSubGroupLab in both title arrays.
 			SetComboTextValue(cbo, G, _boxPlot.Labs.Title1(2).Text)
-			SetComboBox07(cbo)
-			chk = GetCheckBox073()
-			ctl = GetPanelNC5()
+			ComboBox07 = cbo
+			chk = CheckBox073
+			ctl = PanelNC5
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Labs.Title2(2).Active)
-			SetPanelNC52(DirectCast(ctl, PanelNC))
-			SetCheckBox073(DirectCast(chk, CheckBoxNC))
-			cbo = GetComboBox06()
+			PanelNC5 = DirectCast(ctl, PanelNC)
+			CheckBox073 = DirectCast(chk, CheckBoxNC)
+			cbo = ComboBox06
 			SetComboTextValue(cbo, G1, _boxPlot.Labs.Title2(2).Text)
-			SetComboBox06(cbo)
-			chk = GetCheckBox09()
-			ctl = GetPanelNC4()
+			ComboBox06 = cbo
+			chk = CheckBox09
+			ctl = PanelNC4
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Labs.Title1(3).Active)
-			SetPanelNC42(DirectCast(ctl, PanelNC))
-			SetCheckBox092(DirectCast(chk, CheckBoxNC))
-			cbo = GetComboBox05()
+			PanelNC4 = DirectCast(ctl, PanelNC)
+			CheckBox09 = DirectCast(chk, CheckBoxNC)
+			cbo = ComboBox05
 			SetComboTextValue(cbo, PlotSubGroupLab, _boxPlot.Labs.Title1(3).Text)
-			SetComboBox05(cbo)
-			chk = GetCheckBox082()
-			ctl = GetPanelNC3()
+			ComboBox05 = cbo
+			chk = CheckBox082
+			ctl = PanelNC3
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Labs.Title2(3).Active)
-			SetPanelNC3(DirectCast(ctl, PanelNC))
-			SetCheckBox082(DirectCast(chk, CheckBoxNC))
-			cbo = GetComboBox04()
+			PanelNC3 = DirectCast(ctl, PanelNC)
+			CheckBox082 = DirectCast(chk, CheckBoxNC)
+			cbo = ComboBox04
 			SetComboTextValue(cbo, PlotSubGroupLab, _boxPlot.Labs.Title2(3).Text)
-			SetComboBox04(cbo)
-			chk = GetCheckBox45()
-			ctl = GetPanelNC2()
+			ComboBox04 = cbo
+			chk = CheckBox45
+			ctl = PanelNC2
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Labs.Title1(0).Active)
-			SetPanelNC23(DirectCast(ctl, PanelNC))
-			SetCheckBox45(DirectCast(chk, CheckBoxNC))
-			cbo = GetComboBox43()
+			PanelNC2 = DirectCast(ctl, PanelNC)
+			CheckBox45 = DirectCast(chk, CheckBoxNC)
+			cbo = ComboBox43
 			SetComboTextValue(cbo, G, _boxPlot.Labs.Title1(0).Text)
-			SetComboBox43(cbo)
-			chk = GetCheckBox46()
-			ctl = GetPanelNC1()
+			ComboBox43 = cbo
+			chk = CheckBox46
+			ctl = PanelNC1
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Labs.Title2(0).Active)
-			SetPanelNC12(DirectCast(ctl, PanelNC))
-			SetCheckBox46(DirectCast(chk, CheckBoxNC))
-			cbo = GetComboBox40()
+			PanelNC1 = DirectCast(ctl, PanelNC)
+			CheckBox46 = DirectCast(chk, CheckBoxNC)
+			cbo = ComboBox40
 			SetComboTextValue(cbo, G1, _boxPlot.Labs.Title2(0).Text)
-			SetComboBox40(cbo)
-			chk = GetCheckBox37()
-			ctl = GetPanelNC82()
+			ComboBox40 = cbo
+			chk = CheckBox37
+			ctl = PanelNC82
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Labs.Title1(1).Active)
-			SetPanelNC82(DirectCast(ctl, PanelNC))
-			SetCheckBox37(DirectCast(chk, CheckBoxNC))
-			cbo = GetComboBox35()
+			PanelNC82 = DirectCast(ctl, PanelNC)
+			CheckBox37 = DirectCast(chk, CheckBoxNC)
+			cbo = ComboBox35
 			SetComboTextValue(cbo, PlotSubGroupLab, _boxPlot.Labs.Title1(1).Text)
-			SetComboBox35(cbo)
-			chk = GetCheckBox382()
-			ctl = GetPanelNC7()
+			ComboBox35 = cbo
+			chk = CheckBox382
+			ctl = panelNC7
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Labs.Title2(1).Active)
-			SetPanelNC7(DirectCast(ctl, PanelNC))
-			SetCheckBox382(DirectCast(chk, CheckBoxNC))
-			cbo = GetComboBox32()
+			panelNC7 = DirectCast(ctl, PanelNC)
+			CheckBox382 = DirectCast(chk, CheckBoxNC)
+			cbo = ComboBox32
 			SetComboTextValue(cbo, PlotSubGroupLab, _boxPlot.Labs.Title2(1).Text)
-			SetComboBox32(cbo)
+			ComboBox32 = cbo
 
-			chk = get_LegendCheckBox()
-			ctl = GetButton052()
+			chk = LegendCheckBox
+			ctl = Button052
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Box.Side(0).ShowBoxFill)
-			SetButton05(DirectCast(ctl, ButtonNC))
-			SetCheckBox012(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox053()
-			ctl = GetButton082()
+			Button052 = DirectCast(ctl, ButtonNC)
+			LegendCheckBox = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox053
+			ctl = Button082
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Box.Side(1).ShowBoxFill)
-			SetButton082(DirectCast(ctl, ButtonNC))
-			SetCheckBox052(DirectCast(chk, CheckBoxNC))
-			chk = get_NotchCheckBox()
-			ctl = GetButton042()
+			Button082 = DirectCast(ctl, ButtonNC)
+			CheckBox053 = DirectCast(chk, CheckBoxNC)
+			chk = NotchCheckBox
+			ctl = Button042
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Box.Side(0).ShowBoxBorder)
-			SetButton04(DirectCast(ctl, ButtonNC))
-			set_NotchCheckBox(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox092()
-			ctl = GetButton122()
+			Button042 = DirectCast(ctl, ButtonNC)
+			NotchCheckBox = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox092
+			ctl = Button122
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Box.Side(1).ShowBoxBorder)
-			SetButton122(DirectCast(ctl, ButtonNC))
-			SetCheckBox09(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox072()
-			ctl = GetPanel02()
+			Button122 = DirectCast(ctl, ButtonNC)
+			CheckBox092 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox072
+			ctl = Panel02
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Box.Side(0).ShowWhisker)
-			SetPanel02(DirectCast(ctl, PanelNC))
-			SetCheckBox072(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox06()
-			ctl = GetPanel03()
+			Panel02 = DirectCast(ctl, PanelNC)
+			CheckBox072 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox06
+			ctl = Panel03
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Box.Side(1).ShowWhisker)
-			SetPanel03(DirectCast(ctl, PanelNC))
-			SetCheckBox063(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox08()
-			ctl = GetPanel042()
+			Panel03 = DirectCast(ctl, PanelNC)
+			CheckBox06 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox08
+			ctl = Panel042
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Box.Side(0).ShowCrossbar)
-			SetPanel042(DirectCast(ctl, PanelNC))
-			SetCheckBox08(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox022()
-			ctl = GetPanel05()
+			Panel042 = DirectCast(ctl, PanelNC)
+			CheckBox08 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox022
+			ctl = Panel05
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Box.Side(1).ShowCrossbar)
-			SetPanel05(DirectCast(ctl, PanelNC))
-			SetCheckBox022(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox03()
-			ctl = GetPanelNC13()
+			Panel05 = DirectCast(ctl, PanelNC)
+			CheckBox022 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox03
+			ctl = PanelNC13
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Box.ShowMedianLine)
-			SetPanelNC132(DirectCast(ctl, PanelNC))
-			SetCheckBox03(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox042()
-			ctl = GetButton062()
+			PanelNC13 = DirectCast(ctl, PanelNC)
+			CheckBox03 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox042
+			ctl = Button062
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Box.ShowMedianSymbol)
-			SetButton06(DirectCast(ctl, ButtonNC))
-			SetCheckBox04(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox13()
-			ctl = get_ResetButton()
+			Button062 = DirectCast(ctl, ButtonNC)
+			CheckBox042 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox13
+			ctl = ResetButton
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Box.ShowDotPlot)
-			set_ResetButton(DirectCast(ctl, ButtonOrange))
-			SetCheckBox133(DirectCast(chk, CheckBoxNC))
+			ResetButton = DirectCast(ctl, ButtonOrange)
+			CheckBox13 = DirectCast(chk, CheckBoxNC)
 			' For a means plot only, the button's visibility follows the Enabled state that
 			' SetControlEnabledOnCheck gave it just above, and the panel follows the button. Moved
 			' above that call, it would copy the state left from the previous load. The same
 			' pattern repeats for the density, histogram, box plot, percentile and error bar
 			' buttons below.
 			If _isMeansPlot Then
-				get_ResetButton().Visible = get_ResetButton().Enabled
-				GetPanel16().Visible = get_ResetButton().Visible
+				ResetButton.Visible = ResetButton.Enabled
+				Panel16.Visible = ResetButton.Visible
 			End If
-			chk = GetCheckBoxSlot1()
+			chk = CheckBoxSlot1
 			SetCheckBoxValue(chk, _boxPlot.Box.Jitter)
-			SetCheckBoxSlot1(DirectCast(chk, CheckBoxNC))
-			chk = get_MedianCheckBox()
-			ctl = GetButton02()
+			CheckBoxSlot1 = DirectCast(chk, CheckBoxNC)
+			chk = MedianCheckBox
+			ctl = Button02
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Box.Side(0).ShowMildOutliers)
-			SetButton02(DirectCast(ctl, ButtonNC))
-			set_MedianCheckBox(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox10()
-			ctl = GetButton13()
+			Button02 = DirectCast(ctl, ButtonNC)
+			MedianCheckBox = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox10
+			ctl = Button13
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Box.Side(1).ShowMildOutliers)
-			SetButton132(DirectCast(ctl, ButtonNC))
-			SetCheckBox103(DirectCast(chk, CheckBoxNC))
-			chk = get_OutlierCheckBox()
-			ctl = GetButton01()
+			Button13 = DirectCast(ctl, ButtonNC)
+			CheckBox10 = DirectCast(chk, CheckBoxNC)
+			chk = OutlierCheckBox
+			ctl = Button01
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Box.Side(0).ShowSevereOutliers)
-			SetButton012(DirectCast(ctl, ButtonNC))
-			set_OutlierCheckBox(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox112()
-			ctl = GetButton143()
+			Button01 = DirectCast(ctl, ButtonNC)
+			OutlierCheckBox = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox112
+			ctl = Button143
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Box.Side(1).ShowSevereOutliers)
-			SetButton143(DirectCast(ctl, ButtonNC))
-			SetCheckBox11(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox122()
+			Button143 = DirectCast(ctl, ButtonNC)
+			CheckBox112 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox122
 			SetCheckBoxValue(chk, _boxPlot.Box.Notched)
-			SetCheckBox122(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxControl1()
-			ctl = GetPanelControl9()
+			CheckBox122 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxControl1
+			ctl = PanelControl9
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.DataLabel.Active)
-			SetPanelControl9(DirectCast(ctl, PanelNC))
-			SetCheckBoxControl1(DirectCast(chk, CheckBoxNC))
-			Dim btn As Button = GetButtonControl2()
+			PanelControl9 = DirectCast(ctl, PanelNC)
+			CheckBoxControl1 = DirectCast(chk, CheckBoxNC)
+			Dim btn As Button = ButtonControl2
 			WireButtonClick(btn)
-			SetButtonControl2(DirectCast(btn, ButtonNC))
-			btn = GetButtonControl1()
+			ButtonControl2 = DirectCast(btn, ButtonNC)
+			btn = ButtonControl1
 			WireButtonClick(btn)
-			SetButtonControl1(DirectCast(btn, ButtonNC))
-			cbo = GetComboBoxControl3()
+			ButtonControl1 = DirectCast(btn, ButtonNC)
+			cbo = ComboBoxControl3
 			SetComboSelectedIndex(cbo, Reporting.StringTable.ReadString(59413), _boxPlot.DataLabelPosition)
-			SetComboBoxControl3(cbo)
-			chk = GetCheckBoxSlot4()
+			ComboBoxControl3 = cbo
+			chk = CheckBoxSlot4
 			ctl = GetButtonOrange12()
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Density.ShowDensity)
-			SetButtonOrange12(DirectCast(ctl, ButtonOrange))
-			SetCheckBoxSlot4(DirectCast(chk, CheckBoxNC))
+			ButtonOrange12 = DirectCast(ctl, ButtonOrange)
+			CheckBoxSlot4 = DirectCast(chk, CheckBoxNC)
 			If _isMeansPlot Then
 				GetButtonOrange12().Visible = GetButtonOrange12().Enabled
-				GetPanelControl22().Visible = GetButtonOrange12().Visible
+				PanelControl22.Visible = GetButtonOrange12().Visible
 			End If
-			chk = GetCheckBoxSlot2()
-			ctl = GetButtonSlot3()
+			chk = CheckBoxSlot2
+			ctl = ButtonSlot3
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Density.ShowFill)
-			SetButtonSlot3(DirectCast(ctl, ButtonNC))
-			SetCheckBoxSlot2(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxSlot3()
-			ctl = GetButtonSlot42()
+			ButtonSlot3 = DirectCast(ctl, ButtonNC)
+			CheckBoxSlot2 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxSlot3
+			ctl = ButtonSlot42
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Density.ShowBorder)
-			SetButtonSlot4(DirectCast(ctl, ButtonNC))
-			SetCheckBoxSlot3(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox11()
+			ButtonSlot42 = DirectCast(ctl, ButtonNC)
+			CheckBoxSlot3 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox11
 			ctl = GetButtonOrange5()
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.HP.Active)
-			SetButtonOrange5(DirectCast(ctl, ButtonOrange))
-			SetCheckBox12(DirectCast(chk, CheckBoxNC))
+			ButtonOrange5 = DirectCast(ctl, ButtonOrange)
+			CheckBox11 = DirectCast(chk, CheckBoxNC)
 			If _isMeansPlot Then
 				GetButtonOrange5().Visible = GetButtonOrange5().Enabled
-				GetPanel132().Visible = GetButtonOrange5().Visible
+				Panel132.Visible = GetButtonOrange5().Visible
 			End If
-			chk = GetCheckBox7()
-			ctl = GetButton1()
+			chk = CheckBox7
+			ctl = button1
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.HP.Histo.ActiveFill)
-			SetButton24(DirectCast(ctl, ButtonNC))
-			SetCheckBox8(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox9()
-			ctl = GetPanel112()
+			button1 = DirectCast(ctl, ButtonNC)
+			CheckBox7 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox9
+			ctl = Panel112
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.HP.Histo.ActiveLine)
-			SetPanel123(DirectCast(ctl, PanelNC))
-			SetCheckBox102(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox132()
+			Panel112 = DirectCast(ctl, PanelNC)
+			CheckBox9 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox132
 			SetCheckBoxValue(chk, _boxPlot.HP.InteriorLines)
-			SetCheckBox142(DirectCast(chk, CheckBoxNC))
+			CheckBox132 = DirectCast(chk, CheckBoxNC)
 
-			btn = GetButton04()
+			btn = Button04
 			WireButtonClick(btn)
-			SetButton042(DirectCast(btn, ButtonNC))
-			btn = GetButton06()
+			Button04 = DirectCast(btn, ButtonNC)
+			btn = Button06
 			WireButtonClick(btn)
-			SetButton062(DirectCast(btn, ButtonNC))
-			btn = GetButton072()
+			Button06 = DirectCast(btn, ButtonNC)
+			btn = Button072
 			WireButtonClick(btn)
-			SetButton07(DirectCast(btn, ButtonNC))
-			btn = GetButton05()
+			Button072 = DirectCast(btn, ButtonNC)
+			btn = Button05
 			WireButtonClick(btn)
-			SetButton052(DirectCast(btn, ButtonNC))
-			btn = GetButton14()
+			Button05 = DirectCast(btn, ButtonNC)
+			btn = Button14
 			WireButtonClick(btn)
-			SetButton142(DirectCast(btn, ButtonNC))
-			btn = GetButton16()
+			Button14 = DirectCast(btn, ButtonNC)
+			btn = Button16
 			WireButtonClick(btn)
-			SetButton16(DirectCast(btn, ButtonNC))
-			btn = GetButton153()
+			Button16 = DirectCast(btn, ButtonNC)
+			btn = Button153
 			WireButtonClick(btn)
-			SetButton15(DirectCast(btn, ButtonNC))
-			btn = GetButton132()
+			Button153 = DirectCast(btn, ButtonNC)
+			btn = Button132
 			WireButtonClick(btn)
-			SetButton13(DirectCast(btn, ButtonNC))
-			btn = GetButton44()
+			Button132 = DirectCast(btn, ButtonNC)
+			btn = Button44
 			WireButtonClick(btn)
-			SetButton44(DirectCast(btn, ButtonNC))
-			btn = GetButton41()
+			Button44 = DirectCast(btn, ButtonNC)
+			btn = Button41
 			WireButtonClick(btn)
-			SetButton41(DirectCast(btn, ButtonNC))
-			btn = GetButton36()
+			Button41 = DirectCast(btn, ButtonNC)
+			btn = Button36
 			WireButtonClick(btn)
-			SetButton362(DirectCast(btn, ButtonNC))
-			btn = GetButton33()
+			Button36 = DirectCast(btn, ButtonNC)
+			btn = Button33
 			WireButtonClick(btn)
-			SetButton332(DirectCast(btn, ButtonNC))
-			btn = GetButton42()
+			Button33 = DirectCast(btn, ButtonNC)
+			btn = Button42
 			WireButtonClick(btn)
-			SetButton42(DirectCast(btn, ButtonNC))
-			btn = GetButton39()
+			Button42 = DirectCast(btn, ButtonNC)
+			btn = Button39
 			WireButtonClick(btn)
-			SetButton39(DirectCast(btn, ButtonNC))
-			btn = GetButton342()
+			Button39 = DirectCast(btn, ButtonNC)
+			btn = Button342
 			WireButtonClick(btn)
-			SetButton34(DirectCast(btn, ButtonNC))
-			btn = GetButton31()
+			Button342 = DirectCast(btn, ButtonNC)
+			btn = Button31
 			WireButtonClick(btn)
-			SetButton31(DirectCast(btn, ButtonNC))
+			Button31 = DirectCast(btn, ButtonNC)
 
-			chk = GetCheckBox19()
-			ctl = GetPanel032()
+			chk = CheckBox19
+			ctl = Panel032
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Axis(0).Label.Active)
-			SetPanel032(DirectCast(ctl, PanelNC))
-			SetCheckBox19(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox18()
-			ctl = GetPanel24()
+			Panel032 = DirectCast(ctl, PanelNC)
+			CheckBox19 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox18
+			ctl = Panel24
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Axis(1).Label.Active)
-			SetPanel24(DirectCast(ctl, PanelNC))
-			SetCheckBox18(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox24()
-			ctl = GetPanel10()
+			Panel24 = DirectCast(ctl, PanelNC)
+			CheckBox18 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox24
+			ctl = Panel10
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Axis(2).Label.Active)
-			SetPanel102(DirectCast(ctl, PanelNC))
-			SetCheckBox242(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox172()
-			ctl = GetPanel202()
+			Panel10 = DirectCast(ctl, PanelNC)
+			CheckBox24 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox172
+			ctl = Panel202
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Axis(3).Label.Active)
-			SetPanel203(DirectCast(ctl, PanelNC))
-			SetCheckBox17(DirectCast(chk, CheckBoxNC))
+			Panel202 = DirectCast(ctl, PanelNC)
+			CheckBox172 = DirectCast(chk, CheckBoxNC)
 
 			' X1 goes to axes 2 and 3, and Y1 goes to axes 0 and 1. Y1 is replaced only for
 			' PlotKind.Slot1, where the data input type picks its text and the Tag of both Y-axis
@@ -572,56 +572,56 @@ Namespace ZENDEZO
 			End If
 			cbo = GetComboBox08()
 			SetComboTextValue(cbo, Y1, _boxPlot.Axis(0).Label.Text)
-			SetComboBox08(cbo)
+			ComboBox08 = cbo
 			cbo = GetComboBox26()
 			SetComboTextValue(cbo, Y1, _boxPlot.Axis(1).Label.Text)
-			SetComboBox26(cbo)
-			cbo = GetComboBox09()
+			ComboBox26 = cbo
+			cbo = ComboBox09
 			SetComboTextValue(cbo, X1, _boxPlot.Axis(2).Label.Text)
-			SetComboBox09(cbo)
-			cbo = GetComboBox222()
+			ComboBox09 = cbo
+			cbo = ComboBox222
 			SetComboTextValue(cbo, X1, _boxPlot.Axis(3).Label.Text)
-			SetComboBox222(cbo)
+			ComboBox222 = cbo
 
-			btn = GetButton08()
+			btn = Button08
 			WireButtonClick(btn)
-			SetButton08(DirectCast(btn, ButtonNC))
-			btn = GetButton12()
+			Button08 = DirectCast(btn, ButtonNC)
+			btn = Button12
 			WireButtonClick(btn)
-			SetButton12(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot232()
+			Button12 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot232
 			WireButtonClick(btn)
-			SetButtonSlot23(DirectCast(btn, ButtonNC))
-			btn = GetButton27()
+			ButtonSlot232 = DirectCast(btn, ButtonNC)
+			btn = Button27
 			WireButtonClick(btn)
-			SetButton27(DirectCast(btn, ButtonNC))
-			btn = GetButton25()
+			Button27 = DirectCast(btn, ButtonNC)
+			btn = Button25
 			WireButtonClick(btn)
-			SetButton25(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot29()
+			Button25 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot29
 			WireButtonClick(btn)
-			SetButtonSlot29(DirectCast(btn, ButtonNC))
-			btn = GetButton092()
+			ButtonSlot29 = DirectCast(btn, ButtonNC)
+			btn = Button092
 			WireButtonClick(btn)
-			SetButton09(DirectCast(btn, ButtonNC))
-			btn = GetButton11()
+			Button092 = DirectCast(btn, ButtonNC)
+			btn = Button11
 			WireButtonClick(btn)
-			SetButton11(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot03()
+			Button11 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot03
 			WireButtonClick(btn)
-			SetButtonSlot03(DirectCast(btn, ButtonNC))
-			btn = GetButton23()
+			ButtonSlot03 = DirectCast(btn, ButtonNC)
+			btn = Button23
 			WireButtonClick(btn)
-			SetButton23(DirectCast(btn, ButtonNC))
-			btn = GetButton21()
+			Button23 = DirectCast(btn, ButtonNC)
+			btn = Button21
 			WireButtonClick(btn)
-			SetButton21(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot07()
+			Button21 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot07
 			WireButtonClick(btn)
-			SetButtonSlot07(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot10()
+			ButtonSlot07 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot10
 			WireButtonClick(btn)
-			SetButtonSlot112(DirectCast(btn, ButtonNC))
+			ButtonSlot10 = DirectCast(btn, ButtonNC)
 
 			' LoadComments(0) runs first. The fields below then always come from entry 1 of
 			' Comments, so Comments needs at least two elements. The location, rotation and shift
@@ -632,22 +632,22 @@ Namespace ZENDEZO
 			Dim commentIndex As Integer = 1
 			Dim txt As TextBoxNC = GetTextBoxSlot11()
 			SetTextBoxValue(0, txt, comments(commentIndex).Text)
-			SetTextBoxSlot12(txt)
-			txt = GetTextBoxSlot13()
+			TextBoxSlot11 = txt
+			txt = TextBoxSlot13
 			SetTextBoxValue(0, txt, comments(commentIndex).LocationV(comments(commentIndex).LayType))
-			SetTextBoxSlot14(txt)
-			txt = GetTextBoxSlot12()
+			TextBoxSlot13 = txt
+			txt = TextBoxSlot12
 			SetTextBoxValue(0, txt, comments(commentIndex).LocationH(comments(commentIndex).LayType))
-			SetTextBoxSlot13(txt)
-			Dim spin As SpinBoxNC = GetSpinBoxSlot14()
+			TextBoxSlot12 = txt
+			Dim spin As SpinBoxNC = SpinBoxSlot14
 			SetSpinValue(spin, comments(commentIndex).Rotation(comments(commentIndex).LayType))
-			SetSpinBoxSlot15(spin)
-			spin = GetSpinBoxSlot162()
+			SpinBoxSlot14 = spin
+			spin = SpinBoxSlot162
 			SetSpinValue(spin, comments(commentIndex).ShiftV(comments(commentIndex).LayType))
-			SetSpinBoxSlot17(spin)
-			spin = GetSpinBoxSlot17()
+			SpinBoxSlot162 = spin
+			spin = SpinBoxSlot17
 			SetSpinValue(spin, comments(commentIndex).ShiftH(comments(commentIndex).LayType))
-			SetSpinBoxSlot18(spin)
+			SpinBoxSlot17 = spin
 
 			scaleItems = Reporting.StringTable.ReadString(59565)
 			logBaseItems = Reporting.StringTable.ReadString(59586)
@@ -656,214 +656,214 @@ Namespace ZENDEZO
 			' Axis Scale is stored one higher than the combo position. Scale 1 selects index 0,
 			' and Scale 2 selects index 1.
 			SetComboSelectedIndex(cbo, scaleItems, _boxPlot.Axis(0).Scale - 1)
-			SetComboBox18(cbo)
-			cbo = GetComboBox33()
+			ComboBox12 = cbo
+			cbo = ComboBox33
 			SetComboSelectedIndex(cbo, logFormatItems, _boxPlot.Axis(0).LogFormat)
-			SetComboBox3(cbo)
-			cbo = GetComboBox2()
+			ComboBox33 = cbo
+			cbo = ComboBox2
 			SetComboSelectedIndex(cbo, logBaseItems, _boxPlot.Axis(0).LogBaseId)
-			SetComboBox2(cbo)
+			ComboBox2 = cbo
 			binUnitItems = Reporting.StringTable.ReadString(117157)
-			cbo = GetComboBox3()
+			cbo = ComboBox3
 			' Bin units are matched by text with SetComboText, while the bin unit type below is
 			' matched by index.
 			SetComboText(cbo, binUnitItems, _boxPlot.HP.BinUnitIn)
-			SetComboBox4(cbo)
+			ComboBox3 = cbo
 			binUnitTypeItems = Reporting.StringTable.ReadString(117289)
-			cbo = GetComboBox1()
+			cbo = ComboBox1
 			SetComboSelectedIndex(cbo, binUnitTypeItems, _boxPlot.HP.BinUnitType)
-			SetComboBox23(cbo)
+			ComboBox1 = cbo
 			' minRefItems and maxRefItems are each read twice from different string table entries.
 			' The first read serves the axis 0 hold values, the second the line strings of axes 3
 			' and 0. Keep each read ahead of the combos that use it.
 			minRefItems = Reporting.StringTable.ReadString(59688)
-			cbo = GetComboBox5()
+			cbo = ComboBox5
 			SetComboTextValue(cbo, minRefItems, _boxPlot.Axis(0).Ref.MinHold)
-			SetComboBox5(cbo)
+			ComboBox5 = cbo
 			maxRefItems = Reporting.StringTable.ReadString(59763)
-			cbo = GetComboBox4()
+			cbo = ComboBox4
 			SetComboTextValue(cbo, maxRefItems, _boxPlot.Axis(0).Ref.MaxHold)
-			SetComboBox42(cbo)
+			ComboBox4 = cbo
 			minRefItems = Reporting.StringTable.ReadString(59840)
-			cbo = GetComboBox7()
+			cbo = ComboBox7
 			SetComboTextValue(cbo, minRefItems, _boxPlot.Axis(3).Ref.MinLineStr)
-			SetComboBox7(cbo)
-			cbo = GetComboBox9()
+			ComboBox7 = cbo
+			cbo = ComboBox9
 			SetComboTextValue(cbo, minRefItems, _boxPlot.Axis(0).Ref.MinLineStr)
-			SetComboBox9(cbo)
+			ComboBox9 = cbo
 			maxRefItems = Reporting.StringTable.ReadString(59925)
-			cbo = GetComboBox6()
+			cbo = ComboBox6
 			SetComboTextValue(cbo, maxRefItems, _boxPlot.Axis(3).Ref.MaxLineStr)
-			SetComboBox62(cbo)
-			cbo = GetComboBox8()
+			ComboBox6 = cbo
+			cbo = ComboBox8
 			SetComboTextValue(cbo, maxRefItems, _boxPlot.Axis(0).Ref.MaxLineStr)
-			SetComboBox8(cbo)
+			ComboBox8 = cbo
 			crossesItems = Reporting.StringTable.ReadString(60012)
-			cbo = GetComboBox10()
+			cbo = ComboBox10
 			SetComboTextValue(cbo, crossesItems, _boxPlot.Axis(0).CrossesAxis)
-			SetComboBox10(cbo)
-			cbo = GetComboBox11()
+			ComboBox10 = cbo
+			cbo = ComboBox11
 			SetComboTextValue(cbo, crossesItems, _boxPlot.Axis(1).CrossesAxis)
-			SetComboBox11(cbo)
-			cbo = GetComboBox13()
+			ComboBox11 = cbo
+			cbo = ComboBox13
 			SetComboTextValue(cbo, crossesItems, _boxPlot.Axis(3).CrossesAxis)
-			SetComboBox13(cbo)
-			cbo = GetComboBox122()
+			ComboBox13 = cbo
+			cbo = ComboBox122
 			SetComboTextValue(cbo, crossesItems, _boxPlot.Axis(2).CrossesAxis)
-			SetComboBox12(cbo)
+			ComboBox122 = cbo
 			gridLineItems = Reporting.StringTable.ReadString(60067)
-			cbo = GetComboBox17()
+			cbo = ComboBox17
 			SetComboTextValue(cbo, gridLineItems, _boxPlot.GridLine1(0).Txt)
-			SetComboBox17(cbo)
-			cbo = GetComboBox14()
+			ComboBox17 = cbo
+			cbo = ComboBox14
 			SetComboTextValue(cbo, gridLineItems, _boxPlot.GridLine2(0).Txt)
-			SetComboBox14(cbo)
-			cbo = GetComboBox16()
+			ComboBox14 = cbo
+			cbo = ComboBox16
 			SetComboTextValue(cbo, gridLineItems, _boxPlot.GridLine1(1).Txt)
-			SetComboBox16(cbo)
-			cbo = GetComboBox15()
+			ComboBox16 = cbo
+			cbo = ComboBox15
 			SetComboTextValue(cbo, gridLineItems, _boxPlot.GridLine2(1).Txt)
-			SetComboBox15(cbo)
+			ComboBox15 = cbo
 			' This runs after the four grid line combos are filled and before RebuildLegend. It
 			' receives both GridLine1 and GridLine2 at indexes 0 and 1.
 			Reporting.PlotFormFactory.BuildExtraLines(_boxPlot.NumExtraLines, _boxPlot.ExtraLines, _boxPlot.ExtraLineAddEnds, _boxPlot.GridLine1(0), _boxPlot.GridLine2(0), _boxPlot.GridLine1(1), _boxPlot.GridLine2(1))
 			RebuildLegend()
 
-			chk = GetCheckBox212()
-			ctl = GetPanel04()
+			chk = CheckBox212
+			ctl = Panel04
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Axis(0).Line.Active)
-			SetPanel04(DirectCast(ctl, PanelNC))
-			SetCheckBox21(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox202()
-			ctl = GetPanel28()
+			Panel04 = DirectCast(ctl, PanelNC)
+			CheckBox212 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox202
+			ctl = panel28
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Axis(1).Line.Active)
-			SetPanel28(DirectCast(ctl, PanelNC))
-			SetCheckBox202(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox232()
-			ctl = GetPanelNC10()
+			panel28 = DirectCast(ctl, PanelNC)
+			CheckBox202 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox232
+			ctl = panelNC10
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Axis(2).Line.Active)
-			SetPanelNC10(DirectCast(ctl, PanelNC))
-			SetCheckBox232(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox222()
-			ctl = GetPanelNC93()
+			panelNC10 = DirectCast(ctl, PanelNC)
+			CheckBox232 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox222
+			ctl = PanelNC93
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Axis(3).Line.Active)
-			SetPanelNC9(DirectCast(ctl, PanelNC))
-			SetCheckBox222(DirectCast(chk, CheckBoxNC))
-			Dim split As SplitButton = GetSplitButton03()
+			PanelNC93 = DirectCast(ctl, PanelNC)
+			CheckBox222 = DirectCast(chk, CheckBoxNC)
+			Dim split As SplitButton = SplitButton03
 			ConfigureLineGroups(split, _boxPlot.Axis(0).Line)
-			SetSplitButton12(split)
-			split = GetSplitButton29()
+			SplitButton03 = split
+			split = SplitButton29
 			ConfigureLineGroups(split, _boxPlot.Axis(1).Line)
-			SetSplitButton29(split)
-			split = GetSplitButton30()
+			SplitButton29 = split
+			split = SplitButton30
 			ConfigureLineGroups(split, _boxPlot.Axis(2).Line)
-			SetSplitButton30(split)
-			split = GetSplitButton22()
+			SplitButton30 = split
+			split = SplitButton22
 			ConfigureLineGroups(split, _boxPlot.Axis(3).Line)
-			SetSplitButton22(split)
-			btn = GetButton4()
+			SplitButton22 = split
+			btn = Button4
 			WireButtonClick(btn)
-			SetButton4(DirectCast(btn, ButtonNC))
-			btn = GetButton37()
+			Button4 = DirectCast(btn, ButtonNC)
+			btn = Button37
 			WireButtonClick(btn)
-			SetButton3(DirectCast(btn, ButtonNC))
+			Button37 = DirectCast(btn, ButtonNC)
 
-			chk = GetCheckBoxSlot26()
-			ctl = GetPanelSlot21()
+			chk = CheckBoxSlot26
+			ctl = PanelSlot21
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Axis(0).Ref.Active)
-			SetPanelSlot212(DirectCast(ctl, PanelNC))
-			SetCheckBoxSlot26(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxSlot33()
-			ctl = GetPanelSlot27()
+			PanelSlot21 = DirectCast(ctl, PanelNC)
+			CheckBoxSlot26 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxSlot33
+			ctl = PanelSlot27
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Axis(1).Ref.Active)
-			SetPanelSlot27(DirectCast(ctl, PanelNC))
-			SetCheckBoxSlot33(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxSlot09()
-			ctl = GetPanelSlot02()
+			PanelSlot27 = DirectCast(ctl, PanelNC)
+			CheckBoxSlot33 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxSlot09
+			ctl = PanelSlot02
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Axis(2).Ref.Active)
-			SetPanelSlot02(DirectCast(ctl, PanelNC))
-			SetCheckBoxSlot09(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox15()
-			ctl = GetPanelSlot06()
+			PanelSlot02 = DirectCast(ctl, PanelNC)
+			CheckBoxSlot09 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox15
+			ctl = PanelSlot06
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Axis(3).Ref.Active)
-			SetPanelSlot06(DirectCast(ctl, PanelNC))
-			SetCheckBoxSlot55(DirectCast(chk, CheckBoxNC))
-			btn = GetButtonSlot24()
+			PanelSlot06 = DirectCast(ctl, PanelNC)
+			CheckBox15 = DirectCast(chk, CheckBoxNC)
+			btn = ButtonSlot24
 			WireButtonClick(btn)
-			SetButtonSlot24(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot30()
+			ButtonSlot24 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot30
 			WireButtonClick(btn)
-			SetButtonSlot30(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot04()
+			ButtonSlot30 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot04
 			WireButtonClick(btn)
-			SetButtonSlot04(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot08()
+			ButtonSlot04 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot08
 			WireButtonClick(btn)
-			SetButtonSlot08(DirectCast(btn, ButtonNC))
-			chk = GetCheckBoxControl6()
+			ButtonSlot08 = DirectCast(btn, ButtonNC)
+			chk = CheckBoxControl6
 			SetCheckBoxValue(chk, _boxPlot.ReverseGroupAxisOrder)
-			SetCheckBoxControl6(DirectCast(chk, CheckBoxNC))
-			btn = GetButtonSlot22()
+			CheckBoxControl6 = DirectCast(chk, CheckBoxNC)
+			btn = ButtonSlot22
 			WireButtonClick(btn)
-			SetButtonSlot22(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot28()
+			ButtonSlot22 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot28
 			WireButtonClick(btn)
-			SetButtonSlot28(DirectCast(btn, ButtonNC))
+			ButtonSlot28 = DirectCast(btn, ButtonNC)
 
-			chk = GetCheckBoxSlot32()
-			ctl = GetButtonSlot18()
+			chk = CheckBoxSlot32
+			ctl = ButtonSlot18
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Axis(0).TickMajor.Active)
-			SetButtonSlot18(DirectCast(ctl, ButtonNC))
-			SetCheckBoxSlot32(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxSlot25()
-			ctl = GetButtonSlot19()
+			ButtonSlot18 = DirectCast(ctl, ButtonNC)
+			CheckBoxSlot32 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxSlot25
+			ctl = ButtonSlot19
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Axis(1).TickMajor.Active)
-			SetButtonSlot19(DirectCast(ctl, ButtonNC))
-			SetCheckBoxSlot25(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxSlot16()
-			ctl = GetButtonSlot11()
+			ButtonSlot19 = DirectCast(ctl, ButtonNC)
+			CheckBoxSlot25 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxSlot16
+			ctl = ButtonSlot11
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Axis(0).TickMinor.Active)
-			SetButtonSlot11(DirectCast(ctl, ButtonNC))
-			SetCheckBoxSlot16(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxSlot15()
-			ctl = GetButtonSlot12()
+			ButtonSlot11 = DirectCast(ctl, ButtonNC)
+			CheckBoxSlot16 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxSlot15
+			ctl = ButtonSlot12
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Axis(1).TickMinor.Active)
-			SetButtonSlot12(DirectCast(ctl, ButtonNC))
-			SetCheckBoxSlot15(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxSlot01()
-			ctl = GetButton7()
+			ButtonSlot12 = DirectCast(ctl, ButtonNC)
+			CheckBoxSlot15 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxSlot01
+			ctl = Button7
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Axis(2).TickMajor.Active)
-			SetButton8(DirectCast(ctl, ButtonNC))
-			SetCheckBoxSlot01(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxSlot05()
-			ctl = GetButton5()
+			Button7 = DirectCast(ctl, ButtonNC)
+			CheckBoxSlot01 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxSlot05
+			ctl = Button5
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.Axis(3).TickMajor.Active)
-			SetButton6(DirectCast(ctl, ButtonNC))
-			SetCheckBoxSlot05(DirectCast(chk, CheckBoxNC))
-			btn = GetButtonSlot18()
+			Button5 = DirectCast(ctl, ButtonNC)
+			CheckBoxSlot05 = DirectCast(chk, CheckBoxNC)
+			btn = ButtonSlot18
 			WireButtonClick(btn)
-			SetButtonSlot18(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot11()
+			ButtonSlot18 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot11
 			WireButtonClick(btn)
-			SetButtonSlot11(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot19()
+			ButtonSlot11 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot19
 			WireButtonClick(btn)
-			SetButtonSlot19(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot12()
+			ButtonSlot19 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot12
 			WireButtonClick(btn)
-			SetButtonSlot12(DirectCast(btn, ButtonNC))
-			btn = GetButton7()
+			ButtonSlot12 = DirectCast(btn, ButtonNC)
+			btn = Button7
 			WireButtonClick(btn)
-			SetButton8(DirectCast(btn, ButtonNC))
-			btn = GetButton5()
+			Button7 = DirectCast(btn, ButtonNC)
+			btn = Button5
 			WireButtonClick(btn)
-			SetButton6(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot20()
+			Button5 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot20
 			WireButtonClick(btn)
-			SetButtonSlot202(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot13()
+			ButtonSlot20 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot13
 			WireButtonClick(btn)
-			SetButtonSlot13(DirectCast(btn, ButtonNC))
+			ButtonSlot13 = DirectCast(btn, ButtonNC)
 
 			' Only entry 1 of ExtraSymbols.Ref and Group(1) is shown here, so both need at least
 			' two elements. LoadSymbolGroups(0) runs after the location boxes are filled.
@@ -871,117 +871,117 @@ Namespace ZENDEZO
 			Dim symbolIndex As Integer = 1
 			txt = GetTextBoxSlot25()
 			SetTextBoxValue(0, txt, symbolRefs(symbolIndex).LocationX)
-			SetTextBoxSlot26(txt)
+			TextBoxSlot25 = txt
 			txt = GetTextBoxSlot23()
 			SetTextBoxValue(0, txt, symbolRefs(symbolIndex).LocationY)
-			SetTextBoxSlot24(txt)
-			split = GetSplitButtonSlot29()
+			TextBoxSlot23 = txt
+			split = SplitButtonSlot29
 			ApplySymbolImage(split, _boxPlot.ExtraSymbols.Group(1))
-			SetSplitButtonSlot30(split)
+			SplitButtonSlot29 = split
 			LoadSymbolGroups(0)
-			btn = GetButtonSlot422()
+			btn = ButtonSlot422
 			WireButtonClick(btn)
-			SetButtonSlot42(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot41()
+			ButtonSlot422 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot41
 			WireButtonClick(btn)
-			SetButtonSlot41(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot39()
+			ButtonSlot41 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot39
 			WireButtonClick(btn)
-			SetButtonSlot39(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot38()
+			ButtonSlot39 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot38
 			WireButtonClick(btn)
-			SetButtonSlot38(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot37()
+			ButtonSlot38 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot37
 			WireButtonClick(btn)
-			SetButtonSlot37(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot36()
+			ButtonSlot37 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot36
 			WireButtonClick(btn)
-			SetButtonSlot36(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot35()
+			ButtonSlot36 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot35
 			WireButtonClick(btn)
-			SetButtonSlot352(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot34()
+			ButtonSlot35 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot34
 			WireButtonClick(btn)
-			SetButtonSlot34(DirectCast(btn, ButtonNC))
+			ButtonSlot34 = DirectCast(btn, ButtonNC)
 			FillLegendList(0)
 			FillOrderList(0)
 
-			chk = GetCheckBox1()
-			ctl = GetSplitButton12()
+			chk = CheckBox1
+			ctl = SplitButton12
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.PD.ShowBackgroundFrame)
-			SetSplitButton1(DirectCast(ctl, SplitButton))
-			SetCheckBox110(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox26()
-			ctl = GetPanel62()
+			SplitButton12 = DirectCast(ctl, SplitButton)
+			CheckBox1 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox26
+			ctl = panel62
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.PD.ShowBackgroundFill)
-			set_MainPanel(DirectCast(ctl, PanelNC))
-			SetCheckBox23(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox3()
-			ctl = GetPanel53()
+			panel62 = DirectCast(ctl, PanelNC)
+			CheckBox26 = DirectCast(chk, CheckBoxNC)
+			chk = checkBox3
+			ctl = Panel53
 			SetControlEnabledOnCheck(chk, ctl, _boxPlot.PD.ShowInteriorFill)
-			SetPanel5(DirectCast(ctl, PanelNC))
-			SetCheckBox3(DirectCast(chk, CheckBoxNC))
+			Panel53 = DirectCast(ctl, PanelNC)
+			checkBox3 = DirectCast(chk, CheckBoxNC)
 			chk = GetCheckBoxControl24()
 			SetCheckBoxValue(chk, _boxPlot.OverlayAddedPlots)
-			SetCheckBoxControl25(DirectCast(chk, CheckBoxNC))
+			CheckBoxControl24 = DirectCast(chk, CheckBoxNC)
 			' The panel is disabled only when OverlayAddedPlots is exactly 1. A value of 0, or any
 			' other value, leaves it enabled.
-			GetPanelControl4().Enabled = Not (_boxPlot.OverlayAddedPlots = 1)
+			PanelControl4.Enabled = Not (_boxPlot.OverlayAddedPlots = 1)
 			If _isMeansPlot Then
 				GetCheckBoxControl24().Visible = True
-				GetPanelControl4().Visible = True
+				PanelControl4.Visible = True
 			Else
 				GetCheckBoxControl24().Visible = False
-				GetPanelControl4().Visible = False
-				' With the overlay check box hidden, GetCheckBoxControl5 takes its Top so no gap
+				PanelControl4.Visible = False
+				' With the overlay check box hidden, CheckBoxControl5 takes its Top so no gap
 				' is left. On a later call it gets the same Top again, so nothing changes.
-				GetCheckBoxControl5().Top = GetCheckBoxControl24().Top
+				CheckBoxControl5.Top = GetCheckBoxControl24().Top
 			End If
 			' Both subgroup check boxes are shown only when NumFactors is more than 1. At 1 or 0
 			' they are hidden but still loaded from _boxPlot.
-			GetCheckBoxControl5().Visible = _boxPlot.NumFactors > 1
-			chk = GetCheckBoxControl5()
+			CheckBoxControl5.Visible = _boxPlot.NumFactors > 1
+			chk = CheckBoxControl5
 			SetCheckBoxValue(chk, _boxPlot.OverlaySubgroups)
-			SetCheckBoxControl5(DirectCast(chk, CheckBoxNC))
-			GetCheckReverseSubgroupOrder().Visible = _boxPlot.NumFactors > 1
-			chk = GetCheckReverseSubgroupOrder()
+			CheckBoxControl5 = DirectCast(chk, CheckBoxNC)
+			CheckReverseSubgroupOrder.Visible = _boxPlot.NumFactors > 1
+			chk = CheckReverseSubgroupOrder
 			SetCheckBoxValue(chk, _boxPlot.ReverseSubGroupOrder)
-			SetCheckReverseSubgroupOrder(DirectCast(chk, CheckBoxNC))
-			split = GetSplitButton12()
+			CheckReverseSubgroupOrder = DirectCast(chk, CheckBoxNC)
+			split = SplitButton12
 			ConfigureLineGroups(split, _boxPlot.PD.BackgroundFrame)
-			SetSplitButton1(split)
-			split = GetSplitButton02()
+			SplitButton12 = split
+			split = SplitButton02
 			ConfigureSplitFill(split, _boxPlot.PD.BackgroundFill)
-			SetSplitButton02(split)
-			split = GetSplitButton01()
+			SplitButton02 = split
+			split = SplitButton01
 			ConfigureSplitFill(split, _boxPlot.PD.InteriorFill)
-			SetSplitButton01(split)
-			spin = GetMaxSpin()
+			SplitButton01 = split
+			spin = MaxSpin
 			SetSpinValue(spin, _boxPlot.PD.BackgroundTransparency)
-			SetMaxSpin(spin)
-			spin = GetMinSpin()
+			MaxSpin = spin
+			spin = MinSpin
 			SetSpinValue(spin, _boxPlot.PD.InteriorTransparency)
-			SetMinSpin(spin)
-			spin = GetSpinBox53()
+			MinSpin = spin
+			spin = SpinBox53
 			SetSpinValue(spin, _boxPlot.PD.Margin(2))
-			SetSpinBox53(spin)
-			spin = GetSpinBox54()
+			SpinBox53 = spin
+			spin = SpinBox54
 			SetSpinValue(spin, _boxPlot.PD.Margin(3))
-			SetSpinBox54(spin)
-			spin = GetSpinBox()
+			SpinBox54 = spin
+			spin = SpinBox
 			SetSpinValue(spin, _boxPlot.PD.Margin(0))
-			SetSpinBox(spin)
-			spin = GetSpinBox55()
+			SpinBox = spin
+			spin = SpinBox55
 			SetSpinValue(spin, _boxPlot.PD.Margin(1))
-			SetSpinBox55(spin)
+			SpinBox55 = spin
 
 			chk = GetCheckBoxNC8()
 			ctl = GetSplitButton1()
 			Dim ctl2 As Control = GetButtonNC3()
 			SetTwoControlsEnabledOnCheck(chk, ctl, ctl2, _boxPlot.Box.Side(0).ShowConnectBetween)
-			SetButtonNC3(DirectCast(ctl2, ButtonNC))
-			SetSplitButton13(DirectCast(ctl, SplitButton))
-			SetCheckBoxNC8(DirectCast(chk, CheckBoxNC))
+			ButtonNC3 = DirectCast(ctl2, ButtonNC)
+			SplitButton1 = DirectCast(ctl, SplitButton)
+			CheckBoxNC8 = DirectCast(chk, CheckBoxNC)
 			chk = GetCheckBoxNC7()
 			' From here on, ctl2 holds the split button and ctl the button, the reverse of the
 			' block above. The call still passes the split button first, and each DirectCast
@@ -989,84 +989,84 @@ Namespace ZENDEZO
 			ctl2 = GetSplitButton2()
 			ctl = GetButtonNC1()
 			SetTwoControlsEnabledOnCheck(chk, ctl2, ctl, _boxPlot.Box.ShowConnectBetween50)
-			SetButtonNC1(DirectCast(ctl, ButtonNC))
-			SetSplitButton2(DirectCast(ctl2, SplitButton))
-			SetCheckBoxNC7(DirectCast(chk, CheckBoxNC))
+			buttonNC1 = DirectCast(ctl, ButtonNC)
+			SplitButton2 = DirectCast(ctl2, SplitButton)
+			CheckBoxNC7 = DirectCast(chk, CheckBoxNC)
 			chk = GetCheckBoxNC1()
 			ctl2 = GetSplitButton3()
 			ctl = GetButtonNC8()
 			SetTwoControlsEnabledOnCheck(chk, ctl2, ctl, _boxPlot.Box.Side(1).ShowConnectBetween)
-			SetButtonNC8(DirectCast(ctl, ButtonNC))
-			SetSplitButton3(DirectCast(ctl2, SplitButton))
-			SetCheckBoxNC1(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxControl34()
+			ButtonNC8 = DirectCast(ctl, ButtonNC)
+			SplitButton3 = DirectCast(ctl2, SplitButton)
+			CheckBoxNC1 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxControl34
 			ctl2 = GetSplitButtonControl30()
 			ctl = GetButtonControl32()
 			SetTwoControlsEnabledOnCheck(chk, ctl2, ctl, _boxPlot.Box.ShowConnectBetweenMeans)
-			SetButtonControl332(DirectCast(ctl, ButtonNC))
-			SetSplitButtonControl31(DirectCast(ctl2, SplitButton))
-			SetCheckBoxControl35(DirectCast(chk, CheckBoxNC))
+			ButtonControl32 = DirectCast(ctl, ButtonNC)
+			SplitButtonControl30 = DirectCast(ctl2, SplitButton)
+			CheckBoxControl34 = DirectCast(chk, CheckBoxNC)
 			chk = GetCheckBoxNC3()
-			ctl2 = GetButtonNC4()
+			ctl2 = ButtonNC4
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Box.Side(0).ShowConnectWithin)
-			SetButtonNC4(DirectCast(ctl2, ButtonNC))
-			SetCheckBoxNC3(DirectCast(chk, CheckBoxNC))
+			ButtonNC4 = DirectCast(ctl2, ButtonNC)
+			CheckBoxNC3 = DirectCast(chk, CheckBoxNC)
 			chk = GetCheckBoxNC2()
-			ctl2 = GetButtonNC2()
+			ctl2 = ButtonNC2
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Box.ShowConnectWithin50)
-			SetButtonNC2(DirectCast(ctl2, ButtonNC))
-			SetCheckBoxNC2(DirectCast(chk, CheckBoxNC))
+			ButtonNC2 = DirectCast(ctl2, ButtonNC)
+			CheckBoxNC2 = DirectCast(chk, CheckBoxNC)
 			chk = GetCheckBoxNC9()
-			ctl2 = GetButtonNC9()
+			ctl2 = ButtonNC9
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Box.Side(1).ShowConnectWithin)
-			SetButtonNC9(DirectCast(ctl2, ButtonNC))
-			SetCheckBoxNC9(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxControl26()
+			ButtonNC9 = DirectCast(ctl2, ButtonNC)
+			CheckBoxNC9 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxControl26
 			ctl2 = GetButtonControl28()
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Box.ShowConnectWithinMeans)
-			SetButtonControl29(DirectCast(ctl2, ButtonNC))
-			SetCheckBoxControl272(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxNC4()
-			ctl2 = GetButtonNC5()
+			ButtonControl28 = DirectCast(ctl2, ButtonNC)
+			CheckBoxControl26 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxNC4
+			ctl2 = ButtonNC5
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Box.Side(0).ShowBoxExtensions)
-			SetButtonNC5(DirectCast(ctl2, ButtonNC))
-			SetCheckBoxNC4(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxNC5()
-			ctl2 = GetButtonNC6()
+			ButtonNC5 = DirectCast(ctl2, ButtonNC)
+			CheckBoxNC4 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxNC5
+			ctl2 = ButtonNC6
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Box.Side(1).ShowBoxExtensions)
-			SetButtonNC6(DirectCast(ctl2, ButtonNC))
-			SetCheckBoxNC5(DirectCast(chk, CheckBoxNC))
+			ButtonNC6 = DirectCast(ctl2, ButtonNC)
+			CheckBoxNC5 = DirectCast(chk, CheckBoxNC)
 			chk = GetCheckBoxNC6()
-			ctl2 = GetButtonNC7()
+			ctl2 = ButtonNC7
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Box.ShowMedianExtension)
-			SetButtonNC7(DirectCast(ctl2, ButtonNC))
-			SetCheckBoxNC6(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxControl36()
+			ButtonNC7 = DirectCast(ctl2, ButtonNC)
+			CheckBoxNC6 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxControl36
 			ctl2 = GetButtonOrange01()
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Box.ShowBoxPlot)
-			SetButtonOrange01(DirectCast(ctl2, ButtonOrange))
-			SetCheckBoxControl36(DirectCast(chk, CheckBoxNC))
+			ButtonOrange01 = DirectCast(ctl2, ButtonOrange)
+			CheckBoxControl36 = DirectCast(chk, CheckBoxNC)
 			If _isMeansPlot Then
 				GetButtonOrange01().Visible = GetButtonOrange01().Enabled
-				GetPanel172().Visible = GetButtonOrange01().Visible
+				Panel172.Visible = GetButtonOrange01().Visible
 			End If
-			chk = GetCheckBoxSlot5()
-			ctl2 = GetButtonSlot5()
+			chk = CheckBoxSlot5
+			ctl2 = ButtonSlot5
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.PTile.OutLine.Active)
-			SetButtonSlot5(DirectCast(ctl2, ButtonNC))
-			SetCheckBoxSlot5(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxSlot6()
-			ctl2 = get_ShowButton()
+			ButtonSlot5 = DirectCast(ctl2, ButtonNC)
+			CheckBoxSlot5 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxSlot6
+			ctl2 = ShowButton
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.PTile.ShowPercentilePlot)
-			set_ShowButton(DirectCast(ctl2, ButtonOrange))
-			SetCheckBoxSlot6(DirectCast(chk, CheckBoxNC))
+			ShowButton = DirectCast(ctl2, ButtonOrange)
+			CheckBoxSlot6 = DirectCast(chk, CheckBoxNC)
 			If _isMeansPlot Then
-				get_ShowButton().Visible = get_ShowButton().Enabled
-				GetPanel20().Visible = get_ShowButton().Visible
+				ShowButton.Visible = ShowButton.Enabled
+				_panel20.Visible = ShowButton.Visible
 			End If
-			btn = GetButtonSlot5()
+			btn = ButtonSlot5
 			WireButtonClick(btn)
-			SetButtonSlot5(DirectCast(btn, ButtonNC))
+			ButtonSlot5 = DirectCast(btn, ButtonNC)
 
 			' For summary, means and difference input, the raw-data and error bar type controls
 			' are hidden and their values are not loaded. Only the other input types read
@@ -1075,10 +1075,10 @@ Namespace ZENDEZO
 			Dim pnlShift As PanelNC
 			Select Case CurrentDataInputType
 				Case Enums._ProcDataInputType.Summary, Enums._ProcDataInputType.MeansPlot, Enums._ProcDataInputType.DiffsPlot, Enums._ProcDataInputType.DiffsPlot1
-					GetPanelControl10().Visible = False
-					GetCheckBoxControl3().Visible = False
-					GetPanelControl11().Visible = False
-					GetLabelControl48().Visible = False
+					PanelControl10.Visible = False
+					CheckBoxControl3.Visible = False
+					PanelControl11.Visible = False
+					LabelControl48.Visible = False
 					GetComboBoxControl47().Visible = False
 					GetComboBoxControl8().Visible = False
 					GetLabelControl502().Visible = False
@@ -1088,157 +1088,157 @@ Namespace ZENDEZO
 					GetComboBoxControl4().Visible = False
 					GetComboBoxControl7().Visible = False
 					GetComboBoxControl6().Visible = False
-					' shift must be measured before GetLabelControl43 moves, because the move
+					' shift must be measured before LabelControl43 moves, because the move
 					' makes both Tops equal. Example: LabelControl43 at Top 200 and LabelControl48
-					' at 150 give a shift of 50, so GetCheckBoxControl45 and GetPanelControl16
+					' at 150 give a shift of 50, so CheckBoxControl45 and PanelControl16
 					' each move up by 50. On a repeat call the two labels already share a Top, so
 					' shift is 0 and nothing moves twice.
-					shift = GetLabelControl43().Top - GetLabelControl48().Top
-					GetLabelControl43().Top = GetLabelControl48().Top
+					shift = LabelControl43.Top - LabelControl48.Top
+					LabelControl43.Top = LabelControl48.Top
 					GetComboBoxControl462().Top = GetComboBoxControl47().Top
-					chkShift = GetCheckBoxControl45()
+					chkShift = CheckBoxControl45
 					chkShift.Top = chkShift.Top - shift
-					pnlShift = GetPanelControl16()
+					pnlShift = PanelControl16
 					pnlShift.Top = pnlShift.Top - shift
 				Case Else
-					cbo = GetComboBoxControl5()
+					cbo = ComboBoxControl5
 					SetComboSelectedIndex(cbo, Reporting.StringTable.ReadString(117410), _boxPlot.ErrBar.CenterType)
-					SetComboBoxControl5(cbo)
-					chk = GetCheckBoxControl3()
-					ctl2 = GetPanelControl11()
+					ComboBoxControl5 = cbo
+					chk = CheckBoxControl3
+					ctl2 = PanelControl11
 					SetControlEnabledOnCheck(chk, ctl2, _boxPlot.ErrBar.ShowRawSymbol)
-					SetPanelControl11(DirectCast(ctl2, PanelNC))
-					SetCheckBoxControl3(DirectCast(chk, CheckBoxNC))
-					btn = GetButtonControl4()
+					PanelControl11 = DirectCast(ctl2, PanelNC)
+					CheckBoxControl3 = DirectCast(chk, CheckBoxNC)
+					btn = ButtonControl4
 					WireButtonClick(btn)
-					SetButtonControl4(DirectCast(btn, ButtonNC))
-					chk = GetCheckBoxControl4()
+					ButtonControl4 = DirectCast(btn, ButtonNC)
+					chk = CheckBoxControl4
 					ctl2 = GetSpinBoxControl1()
-					ctl = GetLabelControl7()
+					ctl = LabelControl7
 					' The check box enables the jitter spin box and its label together. The
 					' percent is loaded just after, whatever JitterRawData holds.
 					SetTwoControlsEnabledOnCheck(chk, ctl2, ctl, _boxPlot.ErrBar.JitterRawData)
-					SetLabelControl72(DirectCast(ctl, LabelNC))
-					SetSpinBoxControl1(DirectCast(ctl2, SpinBoxNC))
-					SetCheckBoxControl4(DirectCast(chk, CheckBoxNC))
+					LabelControl7 = DirectCast(ctl, LabelNC)
+					SpinBoxControl1 = DirectCast(ctl2, SpinBoxNC)
+					CheckBoxControl4 = DirectCast(chk, CheckBoxNC)
 					spin = GetSpinBoxControl1()
 					SetSpinValue(spin, _boxPlot.ErrBar.RawDataPercentJitter)
-					SetSpinBoxControl1(spin)
+					SpinBoxControl1 = spin
 					cbo = GetComboBoxControl47()
 					SetComboSelectedIndex(cbo, Reporting.StringTable.ReadString(117433), _boxPlot.ErrBar.ErrorBarType)
-					SetComboBoxControl472(cbo)
+					ComboBoxControl47 = cbo
 					cbo = GetComboBoxControl8()
 					SetComboSelectedIndex(cbo, Reporting.StringTable.ReadString(117653), _boxPlot.ErrBar.ErrorBarTypeMedian)
-					SetComboBoxControl8(cbo)
+					ComboBoxControl8 = cbo
 					cbo = GetComboBoxControl49()
 					SetComboTextValue(cbo, Reporting.StringTable.ReadString(117720), _boxPlot.ErrBar.Multiplier)
-					SetComboBoxControl49(cbo)
+					ComboBoxControl49 = cbo
 					cbo = GetComboBoxControl4()
 					SetComboTextValue(cbo, Reporting.StringTable.ReadString(117767), _boxPlot.ErrBar.CILevel)
-					SetComboBoxControl4(cbo)
+					ComboBoxControl4 = cbo
 					cbo = GetComboBoxControl7()
 					SetComboTextValue(cbo, Reporting.StringTable.ReadString(117796), _boxPlot.ErrBar.PercentileLow)
-					SetComboBoxControl7(cbo)
+					ComboBoxControl7 = cbo
 					cbo = GetComboBoxControl6()
 					SetComboTextValue(cbo, Reporting.StringTable.ReadString(117861), _boxPlot.ErrBar.PercentileHigh)
-					SetComboBoxControl6(cbo)
+					ComboBoxControl6 = cbo
 			End Select
 
-			btn = GetButtonControl53()
+			btn = ButtonControl53
 			WireButtonClick(btn)
-			SetButtonControl53(DirectCast(btn, ButtonNC))
+			ButtonControl53 = DirectCast(btn, ButtonNC)
 			btn = GetButtonControl44()
 			WireButtonClick(btn)
-			SetButtonControl44(DirectCast(btn, ButtonNC))
-			btn = GetButton()
+			ButtonControl44 = DirectCast(btn, ButtonNC)
+			btn = Button
 			WireButtonClick(btn)
-			SetButton(DirectCast(btn, ButtonNC))
-			btn = GetButtonControl52()
+			Button = DirectCast(btn, ButtonNC)
+			btn = ButtonControl52
 			WireButtonClick(btn)
-			SetButtonControl52(DirectCast(btn, ButtonNC))
-			chk = GetCheckBox32()
+			ButtonControl52 = DirectCast(btn, ButtonNC)
+			chk = CheckBox32
 			ctl2 = GetButtonOrange3()
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.ErrBar.ShowErrorBar)
-			SetButtonOrange3(DirectCast(ctl2, ButtonOrange))
-			SetCheckBox32(DirectCast(chk, CheckBoxNC))
+			ButtonOrange3 = DirectCast(ctl2, ButtonOrange)
+			CheckBox32 = DirectCast(chk, CheckBoxNC)
 			If _isMeansPlot Then
 				GetButtonOrange3().Visible = GetButtonOrange3().Enabled
-				GetPanel192().Visible = GetButtonOrange3().Visible
+				Panel192.Visible = GetButtonOrange3().Visible
 			End If
-			chk = GetCheckBoxControl54()
-			ctl2 = GetButton()
+			chk = CheckBoxControl54
+			ctl2 = Button
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.ErrBar.ShowSymbol)
-			SetButton(DirectCast(ctl2, ButtonNC))
-			SetCheckBoxControl54(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox14()
-			ctl2 = GetButtonControl52()
+			Button = DirectCast(ctl2, ButtonNC)
+			CheckBoxControl54 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox14
+			ctl2 = ButtonControl52
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.ErrBar.ShowFill)
-			SetButtonControl52(DirectCast(ctl2, ButtonNC))
-			SetCheckBox1(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox23()
-			ctl2 = GetButtonControl53()
+			ButtonControl52 = DirectCast(ctl2, ButtonNC)
+			CheckBox14 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox23
+			ctl2 = ButtonControl53
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.ErrBar.ShowBorder)
-			SetButtonControl53(DirectCast(ctl2, ButtonNC))
-			SetCheckBox24(DirectCast(chk, CheckBoxNC))
+			ButtonControl53 = DirectCast(ctl2, ButtonNC)
+			CheckBox23 = DirectCast(chk, CheckBoxNC)
 			' This runs after the border check box and its button have been set.
 			LoadErrorBarBorder()
-			chk = GetCheckBoxControl41()
-			ctl2 = GetPanelControl422()
+			chk = CheckBoxControl41
+			ctl2 = PanelControl422
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.ErrBar.ShowLine)
-			SetPanelControl42(DirectCast(ctl2, PanelNC))
-			SetCheckBoxControl41(DirectCast(chk, CheckBoxNC))
+			PanelControl422 = DirectCast(ctl2, PanelNC)
+			CheckBoxControl41 = DirectCast(chk, CheckBoxNC)
 			' These two controls are the ones moved up in the summary and means case above. They
 			' are loaded for every input type.
-			chk = GetCheckBoxControl45()
-			ctl2 = GetPanelControl16()
+			chk = CheckBoxControl45
+			ctl2 = PanelControl16
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.ErrBar.ShowCrossBar)
-			SetPanelControl17(DirectCast(ctl2, PanelNC))
-			SetCheckBoxControl45(DirectCast(chk, CheckBoxNC))
+			PanelControl16 = DirectCast(ctl2, PanelNC)
+			CheckBoxControl45 = DirectCast(chk, CheckBoxNC)
 			cbo = GetComboBoxControl462()
 			SetComboSelectedIndex(cbo, Reporting.StringTable.ReadString(117934), _boxPlot.ErrBar.LineDirection)
-			SetComboBoxControl46(cbo)
+			ComboBoxControl462 = cbo
 			' This runs after the whole error bar section, including any layout shift made above.
 			AlignControls()
 
-			spin = GetWidthSpin()
+			spin = WidthSpin
 			SetSpinValue(spin, _boxPlot.PD.DataHeight)
-			SetWidthSpin(spin)
-			spin = GetScaleSpin()
+			WidthSpin = spin
+			spin = ScaleSpin
 			SetSpinValue(spin, _boxPlot.PD.DataWidth)
-			SetScaleSpin(spin)
+			ScaleSpin = spin
 			spin = GetSpinBox9()
 			SetSpinValue(spin, _boxPlot.HP.MaxUniques)
-			SetSpinBox10(spin)
+			SpinBox9 = spin
 			spin = GetSpinBox7()
 			SetSpinValue(spin, _boxPlot.HP.BinCountIn)
-			SetSpinBox8(spin)
-			spin = GetSpinBoxSlot1()
+			SpinBox7 = spin
+			spin = SpinBoxSlot1
 			SetSpinValue(spin, _boxPlot.Box.PercentJitterWidth)
-			SetSpinBoxSlot1(spin)
-			spin = GetSpinBox14()
+			SpinBoxSlot1 = spin
+			spin = SpinBox14
 			SetSpinValue(spin, _boxPlot.Box.PercentWidth)
-			SetSpinBox14(spin)
-			spin = GetSpinBox22()
+			SpinBox14 = spin
+			spin = SpinBox22
 			SetSpinValue(spin, _boxPlot.ErrBar.PercentWidth)
-			SetSpinBox23(spin)
-			spin = GetSpinBoxControl142()
+			SpinBox22 = spin
+			spin = SpinBoxControl142
 			SetSpinValue(spin, _boxPlot.ErrBar.CrossbarPercentWidth)
-			SetSpinBoxControl15(spin)
-			spin = GetSpinBoxControl4()
+			SpinBoxControl142 = spin
+			spin = SpinBoxControl4
 			SetSpinValue(spin, _boxPlot.Density.PercentWidth)
-			SetSpinBoxControl5(spin)
-			spin = GetSpinBox5()
+			SpinBoxControl4 = spin
+			spin = SpinBox5
 			SetSpinValue(spin, _boxPlot.HP.PercentWidth)
-			SetSpinBox6(spin)
-			spin = GetSpinBox33()
+			SpinBox5 = spin
+			spin = SpinBox33
 			SetSpinValue(spin, _boxPlot.PTile.PercentWidth)
-			SetSpinBox32(spin)
+			SpinBox33 = spin
 			' These seven panels are disabled on every call, whatever the stored settings hold.
 			GetPanel102().Enabled = False
 			GetPanelNC522().Enabled = False
 			GetPanelControl42().Enabled = False
 			GetPanelControl60().Enabled = False
-			GetPanelSlot43().Enabled = False
+			PanelSlot43.Enabled = False
 			GetPanelNC322().Enabled = False
 			GetPanel30().Enabled = False
 			LoadGroups(0)
@@ -1253,252 +1253,252 @@ Namespace ZENDEZO
 			If GetCheckedListBoxControl58().Items.Count > 0 Then
 				GetCheckedListBoxControl58().SelectedIndex = 0
 			End If
-			btn = GetButton17()
+			btn = Button17
 			WireButtonClick(btn)
-			SetButton17(DirectCast(btn, ButtonNC))
-			btn = GetButton19()
+			Button17 = DirectCast(btn, ButtonNC)
+			btn = Button19
 			WireButtonClick(btn)
-			SetButton19(DirectCast(btn, ButtonNC))
+			Button19 = DirectCast(btn, ButtonNC)
 			WireLegendRadioButtons()
 
-			chk = GetCheckBox2()
-			ctl2 = GetPanel13()
+			chk = checkBox2
+			ctl2 = Panel13
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Legend.Label.Active)
-			SetPanel1(DirectCast(ctl2, PanelNC))
-			SetCheckBox2(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox17()
-			ctl2 = GetPanel2()
+			Panel13 = DirectCast(ctl2, PanelNC)
+			checkBox2 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox17
+			ctl2 = panel2
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Legend.Label2.Active)
-			SetPanel23(DirectCast(ctl2, PanelNC))
-			SetCheckBox13(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox052()
+			panel2 = DirectCast(ctl2, PanelNC)
+			CheckBox17 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox052
 			SetCheckBoxValue(chk, _boxPlot.Legend.Active)
-			SetCheckBox053(DirectCast(chk, CheckBoxNC))
-			chk = GetShowOutliersBox()
-			ctl2 = GetExportSplitButton()
+			CheckBox052 = DirectCast(chk, CheckBoxNC)
+			chk = ShowOutliersBox
+			ctl2 = ExportSplitButton
 			' The split button enabled here gets its legend frame line settings further down,
 			' after the legend title combos.
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Legend.ShowFrame)
-			SetExportSplitButton(DirectCast(ctl2, SplitButton))
-			SetShowOutliersBox(DirectCast(chk, CheckBoxNC))
-			chk = GetLogScaleBox()
-			ctl2 = GetChartPanel()
+			ExportSplitButton = DirectCast(ctl2, SplitButton)
+			ShowOutliersBox = DirectCast(chk, CheckBoxNC)
+			chk = LogScaleBox
+			ctl2 = ChartPanel
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Legend.ShowFill)
-			SetChartPanel(DirectCast(ctl2, PanelNC))
-			SetLogScaleBox(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxSlot100()
-			ctl2 = GetPanelSlot102()
-			ctl = GetPanel32()
+			ChartPanel = DirectCast(ctl2, PanelNC)
+			LogScaleBox = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxSlot100
+			ctl2 = PanelSlot102
+			ctl = panel32
 			SetTwoControlsEnabledOnCheck(chk, ctl2, ctl, _boxPlot.Legend.ShowGroups)
-			SetPanel3(DirectCast(ctl, PanelNC))
-			SetPanelSlot103(DirectCast(ctl2, PanelNC))
-			SetCheckBoxSlot101(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox33()
-			ctl2 = GetPanelControl382()
+			panel32 = DirectCast(ctl, PanelNC)
+			PanelSlot102 = DirectCast(ctl2, PanelNC)
+			CheckBoxSlot100 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox33
+			ctl2 = PanelControl382
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.LegendBP.Active)
-			SetPanelControl39(DirectCast(ctl2, PanelNC))
-			SetCheckBox42(DirectCast(chk, CheckBoxNC))
+			PanelControl382 = DirectCast(ctl2, PanelNC)
+			CheckBox33 = DirectCast(chk, CheckBoxNC)
 			' The legend label arrays are read at index 1 for most settings and at index 0 only
 			' for symbol size, width and length, so each needs at least two entries.
-			chk = GetCheckBoxSlot54()
+			chk = CheckBoxSlot54
 			SetCheckBoxValue(chk, _boxPlot.Legend.GLab(1).NewColumn)
-			SetCheckBoxSlot54(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxNC68()
+			CheckBoxSlot54 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxNC68
 			SetCheckBoxValue(chk, _boxPlot.Legend.TLab(1).NewColumn)
-			SetCheckBoxNC69(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox22()
+			CheckBoxNC68 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox22
 			SetCheckBoxValue(chk, _boxPlot.Legend.VLab(1).NewColumn)
-			SetCheckBox22(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox40()
+			CheckBox22 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox40
 			SetCheckBoxValue(chk, _boxPlot.Legend.SLab(1).NewColumn)
-			SetCheckBox40(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxSlot53()
+			CheckBox40 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxSlot53
 			ctl2 = GetSpinBoxSlot44()
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Legend.GLab(1).ShowVertSpace)
-			SetSpinBoxSlot44(DirectCast(ctl2, SpinBoxNC))
-			SetCheckBoxSlot53(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxNC66()
+			SpinBoxSlot44 = DirectCast(ctl2, SpinBoxNC)
+			CheckBoxSlot53 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxNC66
 			ctl2 = GetSpinBoxNC64()
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Legend.TLab(1).ShowVertSpace)
-			SetSpinBoxNC65(DirectCast(ctl2, SpinBoxNC))
-			SetCheckBoxNC67(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox21()
+			SpinBoxNC64 = DirectCast(ctl2, SpinBoxNC)
+			CheckBoxNC66 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox21
 			ctl2 = GetSpinBox11()
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Legend.VLab(1).ShowVertSpace)
-			SetSpinBox11(DirectCast(ctl2, SpinBoxNC))
-			SetCheckBox212(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox39()
+			SpinBox11 = DirectCast(ctl2, SpinBoxNC)
+			CheckBox21 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox39
 			ctl2 = GetSpinBox31()
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Legend.SLab(1).ShowVertSpace)
-			SetSpinBox31(DirectCast(ctl2, SpinBoxNC))
-			SetCheckBox39(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxSlot52()
-			ctl2 = GetPanelSlot48()
+			SpinBox31 = DirectCast(ctl2, SpinBoxNC)
+			CheckBox39 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxSlot52
+			ctl2 = PanelSlot48
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Legend.GLab(1).CustomTitle)
-			SetPanelSlot48(DirectCast(ctl2, PanelNC))
-			SetCheckBoxSlot52(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxNC63()
-			ctl2 = GetPanelNC54()
+			PanelSlot48 = DirectCast(ctl2, PanelNC)
+			CheckBoxSlot52 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxNC63
+			ctl2 = PanelNC54
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Legend.TLab(1).CustomTitle)
-			SetPanelNC55(DirectCast(ctl2, PanelNC))
-			SetCheckBoxNC63(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox20()
-			ctl2 = GetPanel162()
+			PanelNC54 = DirectCast(ctl2, PanelNC)
+			CheckBoxNC63 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox20
+			ctl2 = Panel162
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Legend.VLab(1).CustomTitle)
-			SetPanel163(DirectCast(ctl2, PanelNC))
-			SetCheckBox20(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox38()
-			ctl2 = GetPanel34()
+			Panel162 = DirectCast(ctl2, PanelNC)
+			CheckBox20 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox38
+			ctl2 = Panel34
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Legend.SLab(1).CustomTitle)
-			SetPanel34(DirectCast(ctl2, PanelNC))
-			SetCheckBox38(DirectCast(chk, CheckBoxNC))
+			Panel34 = DirectCast(ctl2, PanelNC)
+			CheckBox38 = DirectCast(chk, CheckBoxNC)
 			legendTitleItems = Reporting.StringTable.ReadString(60160)
-			cbo = GetComboBox03()
+			cbo = ComboBox03
 			SetComboTextValue(cbo, legendTitleItems, _boxPlot.Legend.Label.Text)
-			SetComboBox03(cbo)
-			cbo = GetComboBox42()
+			ComboBox03 = cbo
+			cbo = ComboBox42
 			SetComboTextValue(cbo, legendTitleItems, _boxPlot.Legend.Label2.Text)
-			SetComboBox44(cbo)
-			split = GetSaveSplitButton()
+			ComboBox42 = cbo
+			split = SaveSplitButton
 			ConfigureSplitFill(split, _boxPlot.Legend.Fill)
-			SetSaveSplitButton(split)
-			split = GetExportSplitButton()
+			SaveSplitButton = split
+			split = ExportSplitButton
 			ConfigureLineGroups(split, _boxPlot.Legend.Frame)
-			SetExportSplitButton(split)
+			ExportSplitButton = split
 
-			btn = GetButton032()
+			btn = Button032
 			WireButtonClick(btn)
-			SetButton032(DirectCast(btn, ButtonNC))
-			btn = GetButton2()
+			Button032 = DirectCast(btn, ButtonNC)
+			btn = Button2
 			WireButtonClick(btn)
-			SetButton2(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot302()
+			Button2 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot302
 			WireButtonClick(btn)
-			SetButtonSlot31(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot46()
+			ButtonSlot302 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot46
 			WireButtonClick(btn)
-			SetButtonSlot46(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot342()
+			ButtonSlot46 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot342
 			WireButtonClick(btn)
-			SetButtonSlot35(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot45()
+			ButtonSlot342 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot45
 			WireButtonClick(btn)
-			SetButtonSlot45(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot23()
+			ButtonSlot45 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot23
 			WireButtonClick(btn)
-			SetButtonSlot2(DirectCast(btn, ButtonNC))
-			btn = GetButtonNC76()
+			ButtonSlot23 = DirectCast(btn, ButtonNC)
+			btn = ButtonNC76
 			WireButtonClick(btn)
-			SetButtonNC77(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot1()
+			ButtonNC76 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot1
 			WireButtonClick(btn)
-			SetButtonSlot1(DirectCast(btn, ButtonNC))
-			btn = GetButtonNC74()
+			ButtonSlot1 = DirectCast(btn, ButtonNC)
+			btn = ButtonNC74
 			WireButtonClick(btn)
-			SetButtonNC75(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot502()
+			ButtonNC74 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot502
 			WireButtonClick(btn)
-			SetButtonSlot51(DirectCast(btn, ButtonNC))
-			btn = GetButton152()
+			ButtonSlot502 = DirectCast(btn, ButtonNC)
+			btn = Button152
 			WireButtonClick(btn)
-			SetButton153(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot49()
+			Button152 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot49
 			WireButtonClick(btn)
-			SetButtonSlot502(DirectCast(btn, ButtonNC))
-			btn = GetButton142()
+			ButtonSlot49 = DirectCast(btn, ButtonNC)
+			btn = Button142
 			WireButtonClick(btn)
-			SetButton14(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot4()
+			Button142 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot4
 			WireButtonClick(btn)
-			SetButtonSlot52(DirectCast(btn, ButtonNC))
-			btn = GetButton332()
+			ButtonSlot4 = DirectCast(btn, ButtonNC)
+			btn = Button332
 			WireButtonClick(btn)
-			SetButton33(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot2()
+			Button332 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot2
 			WireButtonClick(btn)
-			SetButtonSlot32(DirectCast(btn, ButtonNC))
-			btn = GetButton32()
+			ButtonSlot2 = DirectCast(btn, ButtonNC)
+			btn = Button32
 			WireButtonClick(btn)
-			SetButton32(DirectCast(btn, ButtonNC))
-			btn = GetButtonControl100()
+			Button32 = DirectCast(btn, ButtonNC)
+			btn = ButtonControl100
 			WireButtonClick(btn)
-			SetButtonControl101(DirectCast(btn, ButtonNC))
-			btn = GetButtonControl80()
+			ButtonControl100 = DirectCast(btn, ButtonNC)
+			btn = ButtonControl80
 			WireButtonClick(btn)
-			SetButtonControl81(DirectCast(btn, ButtonNC))
-			btn = GetButtonControl98()
+			ButtonControl80 = DirectCast(btn, ButtonNC)
+			btn = ButtonControl98
 			WireButtonClick(btn)
-			SetButtonControl99(DirectCast(btn, ButtonNC))
-			btn = GetButtonControl78()
+			ButtonControl98 = DirectCast(btn, ButtonNC)
+			btn = ButtonControl78
 			WireButtonClick(btn)
-			SetButtonControl79(DirectCast(btn, ButtonNC))
-			btn = GetButtonControl66()
+			ButtonControl78 = DirectCast(btn, ButtonNC)
+			btn = ButtonControl66
 			WireButtonClick(btn)
-			SetButtonControl67(DirectCast(btn, ButtonNC))
-			btn = GetButtonControl64()
+			ButtonControl66 = DirectCast(btn, ButtonNC)
+			btn = ButtonControl64
 			WireButtonClick(btn)
-			SetButtonControl65(DirectCast(btn, ButtonNC))
+			ButtonControl64 = DirectCast(btn, ButtonNC)
 			' This comes after the bin type radios were set near the top of the method and after
 			' the bin combos were filled.
 			ApplyBinType()
 
-			spin = get_SpinBoxTwo()
+			spin = SpinBoxTwo
 			SetSpinValue(spin, _boxPlot.Ex.NumGroups)
-			set_SpinBoxTwo(spin)
+			SpinBoxTwo = spin
 			spin = GetSpinBoxNC5()
 			SetSpinValue(spin, _boxPlot.Ex.NumSubGroups)
-			SetSpinBoxNC5(spin)
+			SpinBoxNC5 = spin
 			' Unlike the first-use block above, these two handlers are attached before the Checked
 			' assignments that follow. On the first call, setting either radio therefore raises
 			' BoxPlotOptionChanged while the form is still loading. Later calls skip the
 			' AddHandler, so neither handler is attached twice.
 			If Not _isReady Then
-				AddHandler GetRadioButtonControl2().CheckedChanged, AddressOf BoxPlotOptionChanged
-				AddHandler GetRadioButtonControl1().CheckedChanged, AddressOf BoxPlotOptionChanged
+				AddHandler RadioButtonControl2.CheckedChanged, AddressOf BoxPlotOptionChanged
+				AddHandler RadioButtonControl1.CheckedChanged, AddressOf BoxPlotOptionChanged
 			End If
 			' Ex.Custom 0 disables GetPanelControl7 and 1 enables it. Any other value leaves both
 			' radios and the panel unchanged.
 			Select Case _boxPlot.Ex.Custom
 				Case 0
-					GetRadioButtonControl2().Checked = True
+					RadioButtonControl2.Checked = True
 					GetPanelControl7().Enabled = False
 				Case 1
-					GetRadioButtonControl1().Checked = True
+					RadioButtonControl1.Checked = True
 					GetPanelControl7().Enabled = True
 			End Select
-			cbo = GetComboBoxControl1()
+			cbo = ComboBoxControl1
 			SetComboTextValue(cbo, Reporting.StringTable.ReadString(80702), CStr(_boxPlot.Ex.YMin))
-			SetComboBoxControl1(cbo)
-			cbo = GetComboBoxControl2()
+			ComboBoxControl1 = cbo
+			cbo = ComboBoxControl2
 			SetComboTextValue(cbo, Reporting.StringTable.ReadString(80813), CStr(_boxPlot.Ex.YMax))
-			SetComboBoxControl2(cbo)
-			btn = GetButtonSlot50()
+			ComboBoxControl2 = cbo
+			btn = ButtonSlot50
 			WireButtonClick(btn)
-			SetButtonSlot50(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot492()
+			ButtonSlot50 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot492
 			WireButtonClick(btn)
-			SetButtonSlot49(DirectCast(btn, ButtonNC))
-			btn = GetButtonNC58()
+			ButtonSlot492 = DirectCast(btn, ButtonNC)
+			btn = ButtonNC58
 			WireButtonClick(btn)
-			SetButtonNC59(DirectCast(btn, ButtonNC))
-			btn = GetButtonNC56()
+			ButtonNC58 = DirectCast(btn, ButtonNC)
+			btn = ButtonNC56
 			WireButtonClick(btn)
-			SetButtonNC57(DirectCast(btn, ButtonNC))
-			btn = GetButton18()
+			ButtonNC56 = DirectCast(btn, ButtonNC)
+			btn = Button18
 			WireButtonClick(btn)
-			SetButton18(DirectCast(btn, ButtonNC))
-			btn = GetButton172()
+			Button18 = DirectCast(btn, ButtonNC)
+			btn = Button172
 			WireButtonClick(btn)
-			SetButton172(DirectCast(btn, ButtonNC))
-			btn = GetButton362()
+			Button172 = DirectCast(btn, ButtonNC)
+			btn = Button362
 			WireButtonClick(btn)
-			SetButton36(DirectCast(btn, ButtonNC))
-			btn = GetButton35()
+			Button362 = DirectCast(btn, ButtonNC)
+			btn = Button35
 			WireButtonClick(btn)
-			SetButton35(DirectCast(btn, ButtonNC))
-			spin = GetWhiskerSpin()
+			Button35 = DirectCast(btn, ButtonNC)
+			spin = WhiskerSpin
 			SetSpinValue(spin, _boxPlot.Legend.Transparency)
-			SetWhiskerSpin(spin)
+			WhiskerSpin = spin
 
 			spacingItems = Reporting.StringTable.ReadString(60321)
 			vLabWidthItems = Reporting.StringTable.ReadString(117969)
@@ -1508,9 +1508,9 @@ Namespace ZENDEZO
 			labelOrderItems = Reporting.StringTable.ReadString(118081)
 			entryDirectionItems = Reporting.StringTable.ReadString(61168)
 			numColumnsItems = Reporting.StringTable.ReadString(61201)
-			cbo = GetComboBoxSlot88()
+			cbo = ComboBoxSlot88
 			SetComboSelectedIndex(cbo, vertSpacingItems, _boxPlot.Legend.VertSpacingType)
-			SetComboBoxSlot89(cbo)
+			ComboBoxSlot88 = cbo
 			' symbolDisplayIndex starts as the stored GLabSymDisplayType and is used directly as
 			' the combo index. The exception is PlotKind.Slot1, where the lists are ordered
 			' differently and the stored value is remapped.
@@ -1626,70 +1626,70 @@ Namespace ZENDEZO
 
 			cbo = GetComboBoxSlot41()
 			SetComboSelectedIndex(cbo, legendColorItems, _boxPlot.Legend.GLabColorSource)
-			SetComboBoxSlot42(cbo)
+			ComboBoxSlot41 = cbo
 			cbo = GetComboBoxSlot96()
 			SetComboSelectedIndex(cbo, symbolDisplayItems, symbolDisplayIndex)
-			SetComboBoxSlot97(cbo)
+			ComboBoxSlot96 = cbo
 			cbo = GetComboBoxSlot92()
 			SetComboSelectedIndex(cbo, symbolSizeItems, _boxPlot.Legend.GLabUseActualSymSize)
-			SetComboBoxSlot93(cbo)
-			cbo = GetComboBoxSlot104()
+			ComboBoxSlot92 = cbo
+			cbo = ComboBoxSlot104
 			SetComboSelectedIndex(cbo, displayAsSquaresItems, _boxPlot.Legend.SLabDisplayAsSquares)
-			SetComboBoxSlot105(cbo)
-			cbo = GetComboBoxSlot108()
+			ComboBoxSlot104 = cbo
+			cbo = ComboBoxSlot108
 			SetComboSelectedIndex(cbo, symbolSizeItems, _boxPlot.Legend.SLabUseActualSymSize)
-			SetComboBox1(cbo)
-			cbo = GetComboBoxControl52()
+			ComboBoxSlot108 = cbo
+			cbo = ComboBoxControl52
 			SetComboSelectedIndex(cbo, labelOrderItems, _boxPlot.LegendBP.Lab(1).LabelOrder)
-			SetComboBoxControl53(cbo)
-			txt = GetTextBoxNC40()
+			ComboBoxControl52 = cbo
+			txt = TextBoxNC40
 			SetTextBoxValue(1, txt, _boxPlot.Legend.TLab(1).CombiningText)
-			SetTextBoxNC41(txt)
-			txt = GetTextBoxControl48()
+			TextBoxNC40 = txt
+			txt = TextBoxControl48
 			SetTextBoxValue(1, txt, _boxPlot.LegendBP.Lab(1).CombiningText)
-			SetTextBoxControl49(txt)
-			cbo = GetComboBox22()
+			TextBoxControl48 = txt
+			cbo = ComboBox22
 			SetComboSelectedIndex(cbo, numColumnsItems, _boxPlot.Legend.NumColumns)
-			SetComboBox22(cbo)
-			cbo = GetComboBox34()
+			ComboBox22 = cbo
+			cbo = ComboBox34
 			SetComboSelectedIndex(cbo, entryDirectionItems, _boxPlot.Legend.EntryDirection)
-			SetComboBox33(cbo)
-			cbo = GetComboBoxSlot1()
+			ComboBox34 = cbo
+			cbo = ComboBoxSlot1
 			SetComboSelectedIndex(cbo, Reporting.StringTable.ReadString(60469), _boxPlot.Legend.TLabColorSource)
-			SetComboBoxSlot12(cbo)
-			cbo = GetComboBoxControl96()
+			ComboBoxSlot1 = cbo
+			cbo = ComboBoxControl96
 			SetComboSelectedIndex(cbo, Reporting.StringTable.ReadString(119350), _boxPlot.LegendBP.LabColorSource)
-			SetComboBoxControl97(cbo)
-			cbo = GetComboBoxControl106()
+			ComboBoxControl96 = cbo
+			cbo = ComboBoxControl106
 			SetComboSelectedIndex(cbo, Reporting.StringTable.ReadString(119399), _boxPlot.LegendBP.DisplayAs)
-			SetComboBoxControl107(cbo)
-			cbo = GetComboBoxNC106()
+			ComboBoxControl106 = cbo
+			cbo = ComboBoxNC106
 			SetComboSelectedIndex(cbo, Reporting.StringTable.ReadString(117969), _boxPlot.Legend.TLabWidthSource)
-			SetComboBoxNC107(cbo)
-			cbo = GetComboBoxControl46()
+			ComboBoxNC106 = cbo
+			cbo = ComboBoxControl46
 			SetComboSelectedIndex(cbo, showSymbolItems, _boxPlot.LegendBP.Lab(1).ShowSymbols)
-			SetComboBoxControl47(cbo)
-			cbo = GetComboBoxSlot48()
+			ComboBoxControl46 = cbo
+			cbo = ComboBoxSlot48
 			SetComboSelectedIndex(cbo, Reporting.StringTable.ReadString(60469), _boxPlot.Legend.VLabColorSource)
-			SetComboBoxSlot49(cbo)
-			cbo = GetComboBoxSlot26()
+			ComboBoxSlot48 = cbo
+			cbo = ComboBoxSlot26
 			SetComboSelectedIndex(cbo, vLabWidthItems, _boxPlot.Legend.VLabWidthSource)
-			SetComboBoxSlot27(cbo)
-			cbo = GetComboBoxSlot54()
+			ComboBoxSlot26 = cbo
+			cbo = ComboBoxSlot54
 			SetComboSelectedIndex(cbo, Reporting.StringTable.ReadString(60539), _boxPlot.Legend.SLabColorSource)
-			SetComboBoxSlot1(cbo)
-			cbo = get_GroupComboBox2()
+			ComboBoxSlot54 = cbo
+			cbo = GroupComboBox2
 			SetComboSelectedIndex(cbo, Reporting.StringTable.ReadString(61312), _boxPlot.Legend.ActiveOnlyIfMultiGroups)
-			set_GroupComboBox(cbo)
-			cbo = GetComboBoxSlot2()
+			GroupComboBox2 = cbo
+			cbo = ComboBoxSlot2
 			SetComboSelectedIndex(cbo, Reporting.StringTable.ReadString(95339), _boxPlot.Density.SmoothMethod)
-			SetComboBoxSlot2(cbo)
-			cbo = GetComboBoxControl35()
+			ComboBoxSlot2 = cbo
+			cbo = ComboBoxControl35
 			SetComboSelectedIndex(cbo, Reporting.StringTable.ReadString(119446), _boxPlot.Density.Shape)
-			SetComboBoxControl35(cbo)
-			cbo = GetComboBox52()
+			ComboBoxControl35 = cbo
+			cbo = ComboBox52
 			SetComboSelectedIndex(cbo, Reporting.StringTable.ReadString(119688), _boxPlot.HP.Shape)
-			SetComboBox6(cbo)
+			ComboBox52 = cbo
 			UpdateSectionVisibility()
 			' Each width panel is enabled only for a nonzero width source; 0 disables it.
 			If _boxPlot.Legend.TLabWidthSource = 0 Then
@@ -1703,253 +1703,253 @@ Namespace ZENDEZO
 				GetPanelSlot14().Enabled = True
 			End If
 
-			spin = GetSpinBoxControl72()
+			spin = SpinBoxControl72
 			SetSpinValue(spin, _boxPlot.LegendBP.Lab(1).VerticalSpace)
-			SetSpinBoxControl73(spin)
+			SpinBoxControl72 = spin
 			spin = GetSpinBoxSlot44()
 			SetSpinValue(spin, _boxPlot.Legend.GLab(1).VerticalSpace)
-			SetSpinBoxSlot44(spin)
+			SpinBoxSlot44 = spin
 			spin = GetSpinBoxNC64()
 			SetSpinValue(spin, _boxPlot.Legend.TLab(1).VerticalSpace)
-			SetSpinBoxNC65(spin)
+			SpinBoxNC64 = spin
 			spin = GetSpinBox11()
 			SetSpinValue(spin, _boxPlot.Legend.VLab(1).VerticalSpace)
-			SetSpinBox11(spin)
+			SpinBox11 = spin
 			spin = GetSpinBox31()
 			SetSpinValue(spin, _boxPlot.Legend.SLab(1).VerticalSpace)
-			SetSpinBox31(spin)
-			spin = GetSpinBoxSlot38()
+			SpinBox31 = spin
+			spin = SpinBoxSlot38
 			SetSpinValue(spin, _boxPlot.Legend.GLab(0).SymbolSize)
-			SetSpinBoxSlot39(spin)
-			spin = GetSpinBox022()
+			SpinBoxSlot38 = spin
+			spin = SpinBox022
 			SetSpinValue(spin, _boxPlot.Legend.GLab(1).SymbolSize)
-			SetSpinBox02(spin)
-			spin = GetSpinBox12()
+			SpinBox022 = spin
+			spin = SpinBox12
 			SetSpinValue(spin, _boxPlot.Legend.SLab(0).SymbolSize)
-			SetSpinBox1(spin)
+			SpinBox12 = spin
 			spin = GetSpinBox42()
 			SetSpinValue(spin, _boxPlot.Legend.SLab(1).SymbolSize)
-			SetSpinBox42(spin)
-			spin = GetSpinBox1()
+			spinBox42 = spin
+			spin = SpinBox1
 			SetSpinValue(spin, _boxPlot.LegendBP.Lab(0).SymbolSize)
-			SetSpinBox22(spin)
-			spin = GetSpinBox3()
+			SpinBox1 = spin
+			spin = SpinBox3
 			SetSpinValue(spin, _boxPlot.LegendBP.Lab(1).SymbolSize)
-			SetSpinBox4(spin)
+			SpinBox3 = spin
 			txt = GetTextBox1()
 			SetTextBoxValue(1, txt, _boxPlot.LegendBP.Lab(1).TxT.Text)
-			SetTextBox2(txt)
-			spin = GetSpinBoxNC96()
+			TextBox1 = txt
+			spin = SpinBoxNC96
 			SetSpinValue(spin, _boxPlot.Legend.TLab(0).Width)
-			SetSpinBoxNC97(spin)
+			SpinBoxNC96 = spin
 			spin = GetSpinBoxNC72()
 			SetSpinValue(spin, _boxPlot.Legend.TLab(1).Width)
-			SetSpinBoxNC73(spin)
-			spin = GetSpinBoxNC100()
+			SpinBoxNC72 = spin
+			spin = SpinBoxNC100
 			SetSpinValue(spin, _boxPlot.Legend.TLab(0).Length)
-			SetSpinBoxNC101(spin)
+			SpinBoxNC100 = spin
 			spin = GetSpinBoxNC70()
 			SetSpinValue(spin, _boxPlot.Legend.TLab(1).Length)
-			SetSpinBoxNC71(spin)
-			spin = GetSpinBoxSlot16()
+			SpinBoxNC70 = spin
+			spin = SpinBoxSlot16
 			SetSpinValue(spin, _boxPlot.Legend.VLab(0).Width)
-			SetSpinBoxSlot172(spin)
-			spin = GetSpinBoxSlot20()
+			SpinBoxSlot16 = spin
+			spin = SpinBoxSlot20
 			SetSpinValue(spin, _boxPlot.Legend.VLab(0).Length)
-			SetSpinBoxSlot21(spin)
+			SpinBoxSlot20 = spin
 			spin = GetSpinBox13()
 			SetSpinValue(spin, _boxPlot.Legend.VLab(1).Width)
-			SetSpinBox13(spin)
+			SpinBox13 = spin
 			spin = GetSpinBox122()
 			SetSpinValue(spin, _boxPlot.Legend.VLab(1).Length)
-			SetSpinBox12(spin)
-			txt = GetTextBoxControl68()
+			SpinBox122 = spin
+			txt = TextBoxControl68
 			SetTextBoxValue(1, txt, _boxPlot.LegendBP.Lab(1).Title.Text)
-			SetTextBoxControl69(txt)
-			txt = GetTextBoxSlot51()
+			TextBoxControl68 = txt
+			txt = TextBoxSlot51
 			SetTextBoxValue(1, txt, _boxPlot.Legend.GLab(1).Title.Text)
-			SetTextBoxSlot51(txt)
-			txt = GetTextBoxNC60()
+			TextBoxSlot51 = txt
+			txt = TextBoxNC60
 			SetTextBoxValue(1, txt, _boxPlot.Legend.TLab(1).Title.Text)
-			SetTextBoxNC61(txt)
-			txt = GetTextBox19()
+			TextBoxNC60 = txt
+			txt = TextBox19
 			SetTextBoxValue(1, txt, _boxPlot.Legend.VLab(1).Title.Text)
-			SetTextBox19(txt)
+			TextBox19 = txt
 			txt = GetTextBox37()
 			SetTextBoxValue(1, txt, _boxPlot.Legend.SLab(1).Title.Text)
-			SetTextBox37(txt)
+			TextBox37 = txt
 			txt = GetTextBoxSlot47()
 			SetTextBoxValue(1, txt, _boxPlot.Legend.GLab(1).TxT.Text)
-			SetTextBoxSlot47(txt)
-			cbo = GetComboBoxNC78()
+			TextBoxSlot47 = txt
+			cbo = ComboBoxNC78
 			SetComboTextValue(cbo, Reporting.StringTable.ReadString(108328), _boxPlot.Legend.TLab(1).TxT.Text)
-			SetComboBoxNC79(cbo)
-			txt = GetTextBox23()
+			ComboBoxNC78 = cbo
+			txt = TextBox23
 			SetTextBoxValue(1, txt, _boxPlot.Legend.VLab(1).TxT.Text)
-			SetTextBox23(txt)
+			TextBox23 = txt
 			txt = GetTextBox45()
 			SetTextBoxValue(1, txt, _boxPlot.Legend.SLab(1).TxT.Text)
-			SetTextBox45(txt)
+			TextBox45 = txt
 
-			chk = GetCheckBox07()
-			ctl2 = GetButtonSlot46()
+			chk = CheckBox07
+			ctl2 = ButtonSlot46
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Legend.GLab(1).CustomFont)
-			SetButtonSlot46(DirectCast(ctl2, ButtonNC))
-			SetCheckBox07(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox05()
+			ButtonSlot46 = DirectCast(ctl2, ButtonNC)
+			CheckBox07 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox05
 			ctl2 = GetTextBoxSlot47()
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Legend.GLab(1).CustomLabel)
-			SetTextBoxSlot47(DirectCast(ctl2, TextBoxNC))
-			SetCheckBox05(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox062()
-			ctl2 = GetButtonSlot45()
+			TextBoxSlot47 = DirectCast(ctl2, TextBoxNC)
+			CheckBox05 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox062
+			ctl2 = ButtonSlot45
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Legend.GLab(1).CustomLayout)
-			SetButtonSlot45(DirectCast(ctl2, ButtonNC))
-			SetCheckBox062(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox04()
-			ctl2 = GetPanel012()
+			ButtonSlot45 = DirectCast(ctl2, ButtonNC)
+			CheckBox062 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox04
+			ctl2 = Panel012
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Legend.GLab(1).CustomSize)
-			SetPanel01(DirectCast(ctl2, PanelNC))
-			SetCheckBox042(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxControl56()
-			ctl2 = GetPanelControl44()
+			Panel012 = DirectCast(ctl2, PanelNC)
+			CheckBox04 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxControl56
+			ctl2 = PanelControl44
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.LegendBP.Lab(1).ShowByGroups)
-			SetPanelControl45(DirectCast(ctl2, PanelNC))
-			SetCheckBoxControl57(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox5()
+			PanelControl44 = DirectCast(ctl2, PanelNC)
+			CheckBoxControl56 = DirectCast(chk, CheckBoxNC)
+			chk = checkBox5
 			ctl2 = GetTextBox1()
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.LegendBP.Lab(1).CustomLabel)
-			SetTextBox2(DirectCast(ctl2, TextBoxNC))
-			SetCheckBox6(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxControl84()
-			ctl2 = GetButtonControl80()
+			TextBox1 = DirectCast(ctl2, TextBoxNC)
+			checkBox5 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxControl84
+			ctl2 = ButtonControl80
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.LegendBP.Lab(1).CustomFont)
-			SetButtonControl81(DirectCast(ctl2, ButtonNC))
-			SetCheckBoxControl85(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxControl82()
-			ctl2 = GetButtonControl78()
+			ButtonControl80 = DirectCast(ctl2, ButtonNC)
+			CheckBoxControl84 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxControl82
+			ctl2 = ButtonControl78
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.LegendBP.Lab(1).CustomLayout)
-			SetButtonControl79(DirectCast(ctl2, ButtonNC))
-			SetCheckBoxControl83(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox16()
-			ctl2 = GetPanel110()
+			ButtonControl78 = DirectCast(ctl2, ButtonNC)
+			CheckBoxControl82 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox16
+			ctl2 = Panel110
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.LegendBP.Lab(1).CustomSize)
-			SetPanel22(DirectCast(ctl2, PanelNC))
-			SetCheckBox29(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxControl76()
+			Panel110 = DirectCast(ctl2, PanelNC)
+			CheckBox16 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxControl76
 			SetCheckBoxValue(chk, _boxPlot.LegendBP.Lab(1).NewColumn)
-			SetCheckBoxControl77(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxControl74()
-			ctl2 = GetSpinBoxControl72()
+			CheckBoxControl76 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxControl74
+			ctl2 = SpinBoxControl72
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.LegendBP.Lab(1).ShowVertSpace)
-			SetSpinBoxControl73(DirectCast(ctl2, SpinBoxNC))
-			SetCheckBoxControl75(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxControl70()
-			ctl2 = GetPanelControl62()
+			SpinBoxControl72 = DirectCast(ctl2, SpinBoxNC)
+			CheckBoxControl74 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxControl70
+			ctl2 = PanelControl62
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.LegendBP.Lab(1).CustomTitle)
-			SetPanelControl63(DirectCast(ctl2, PanelNC))
-			SetCheckBoxControl71(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxNC88()
-			ctl2 = GetButtonNC76()
+			PanelControl62 = DirectCast(ctl2, PanelNC)
+			CheckBoxControl70 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxNC88
+			ctl2 = ButtonNC76
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Legend.TLab(1).CustomFont)
-			SetButtonNC77(DirectCast(ctl2, ButtonNC))
-			SetCheckBoxNC89(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxNC86()
-			ctl2 = GetButtonNC74()
+			ButtonNC76 = DirectCast(ctl2, ButtonNC)
+			CheckBoxNC88 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxNC86
+			ctl2 = ButtonNC74
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Legend.TLab(1).CustomLayout)
-			SetButtonNC75(DirectCast(ctl2, ButtonNC))
-			SetCheckBoxNC87(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxNC84()
+			ButtonNC74 = DirectCast(ctl2, ButtonNC)
+			CheckBoxNC86 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxNC84
 			ctl2 = GetSpinBoxNC72()
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Legend.TLab(1).CustomWidth)
-			SetSpinBoxNC73(DirectCast(ctl2, SpinBoxNC))
-			SetCheckBoxNC85(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxNC82()
+			SpinBoxNC72 = DirectCast(ctl2, SpinBoxNC)
+			CheckBoxNC84 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxNC82
 			ctl2 = GetSpinBoxNC70()
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Legend.TLab(1).CustomLength)
-			SetSpinBoxNC71(DirectCast(ctl2, SpinBoxNC))
-			SetCheckBoxNC83(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox28()
-			ctl2 = GetButton152()
+			SpinBoxNC70 = DirectCast(ctl2, SpinBoxNC)
+			CheckBoxNC82 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox28
+			ctl2 = Button152
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Legend.VLab(1).CustomFont)
-			SetButton153(DirectCast(ctl2, ButtonNC))
-			SetCheckBox28(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox27()
-			ctl2 = GetButton142()
+			Button152 = DirectCast(ctl2, ButtonNC)
+			CheckBox28 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox27
+			ctl2 = Button142
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Legend.VLab(1).CustomLayout)
-			SetButton14(DirectCast(ctl2, ButtonNC))
-			SetCheckBox27(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox262()
+			Button142 = DirectCast(ctl2, ButtonNC)
+			CheckBox27 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox262
 			ctl2 = GetSpinBox13()
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Legend.VLab(1).CustomWidth)
-			SetSpinBox13(DirectCast(ctl2, SpinBoxNC))
-			SetCheckBox26(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox25()
+			SpinBox13 = DirectCast(ctl2, SpinBoxNC)
+			CheckBox262 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox25
 			ctl2 = GetSpinBox122()
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Legend.VLab(1).CustomLength)
-			SetSpinBox12(DirectCast(ctl2, SpinBoxNC))
-			SetCheckBox25(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox48()
-			ctl2 = GetButton332()
+			SpinBox122 = DirectCast(ctl2, SpinBoxNC)
+			CheckBox25 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox48
+			ctl2 = Button332
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Legend.SLab(1).CustomFont)
-			SetButton33(DirectCast(ctl2, ButtonNC))
-			SetCheckBox48(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox47()
-			ctl2 = GetButton32()
+			Button332 = DirectCast(ctl2, ButtonNC)
+			CheckBox48 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox47
+			ctl2 = Button32
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Legend.SLab(1).CustomLayout)
-			SetButton32(DirectCast(ctl2, ButtonNC))
-			SetCheckBox47(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox44()
-			ctl2 = GetPanel41()
+			Button32 = DirectCast(ctl2, ButtonNC)
+			CheckBox47 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox44
+			ctl2 = Panel41
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Legend.SLab(1).CustomSize)
-			SetPanel41(DirectCast(ctl2, PanelNC))
-			SetCheckBox44(DirectCast(chk, CheckBoxNC))
+			Panel41 = DirectCast(ctl2, PanelNC)
+			CheckBox44 = DirectCast(chk, CheckBoxNC)
 
-			spin = GetSpinBoxSlot86()
+			spin = SpinBoxSlot86
 			SetSpinValue(spin, _boxPlot.Legend.MarginInside(0))
-			SetSpinBoxSlot87(spin)
-			spin = GetSpinBoxSlot84()
+			SpinBoxSlot86 = spin
+			spin = SpinBoxSlot84
 			SetSpinValue(spin, _boxPlot.Legend.MarginInside(1))
-			SetSpinBoxSlot85(spin)
-			spin = GetSpinBoxSlot82()
+			SpinBoxSlot84 = spin
+			spin = SpinBoxSlot82
 			SetSpinValue(spin, _boxPlot.Legend.MarginInside(2))
-			SetSpinBoxSlot83(spin)
-			spin = GetSpinBoxSlot80()
+			SpinBoxSlot82 = spin
+			spin = SpinBoxSlot80
 			SetSpinValue(spin, _boxPlot.Legend.MarginInside(3))
-			SetSpinBoxSlot81(spin)
-			spin = GetSpinBoxSlot78()
+			SpinBoxSlot80 = spin
+			spin = SpinBoxSlot78
 			SetSpinValue(spin, _boxPlot.Legend.MarginInsideBetweenColumns)
-			SetSpinBoxSlot79(spin)
-			spin = GetSpinBox2()
+			SpinBoxSlot78 = spin
+			spin = SpinBox2
 			SetSpinValue(spin, _boxPlot.Legend.MarginInsideBetweenSymText)
-			SetSpinBox2(spin)
-			spin = GetSpinBox32()
+			SpinBox2 = spin
+			spin = SpinBox32
 			SetSpinValue(spin, _boxPlot.Legend.MarginBetweenRowSections)
-			SetSpinBox3(spin)
-			spin = get_SpinBoxOne()
+			SpinBox32 = spin
+			spin = SpinBoxOne
 			SetSpinValue(spin, _boxPlot.Legend.Margin(0))
-			set_SpinBoxOne(spin)
-			spin = GetSpinBoxSlot62()
+			SpinBoxOne = spin
+			spin = SpinBoxSlot62
 			SetSpinValue(spin, _boxPlot.Legend.Margin(1))
-			SetSpinBoxSlot63(spin)
-			spin = GetSpinBoxSlot68()
+			SpinBoxSlot62 = spin
+			spin = SpinBoxSlot68
 			SetSpinValue(spin, _boxPlot.Legend.Margin(2))
-			SetSpinBoxSlot69(spin)
-			spin = GetSpinBoxSlot74()
+			SpinBoxSlot68 = spin
+			spin = SpinBoxSlot74
 			SetSpinValue(spin, _boxPlot.Legend.Margin(3))
-			SetSpinBoxSlot75(spin)
-			spin = GetSpinBoxSlot442()
+			SpinBoxSlot74 = spin
+			spin = SpinBoxSlot442
 			SetSpinValue(spin, _boxPlot.Legend.SpacingAfter)
-			SetSpinBoxSlot45(spin)
-			spin = GetSpinBoxSlot48()
+			SpinBoxSlot442 = spin
+			spin = SpinBoxSlot48
 			SetSpinValue(spin, _boxPlot.Legend.SpacingBefore)
-			SetSpinBoxSlot49(spin)
-			spin = GetDecimalsSpin()
+			SpinBoxSlot48 = spin
+			spin = DecimalsSpin
 			SetSpinValue(spin, _boxPlot.Legend.ShiftV)
-			SetDecimalsSpin(spin)
-			spin = GetPrecisionSpin()
+			DecimalsSpin = spin
+			spin = PrecisionSpin
 			SetSpinValue(spin, _boxPlot.Legend.ShiftH)
-			SetPrecisionSpin(spin)
+			PrecisionSpin = spin
 			' These calls run after every legend control above has been given its value, so each
 			' one sees the loaded settings.
 			FillLegend()
@@ -1958,219 +1958,219 @@ Namespace ZENDEZO
 			LoadSegmentValues()
 			UpdateSegmentLabels()
 
-			btn = GetButton042()
+			btn = Button042
 			WireButtonClick(btn)
-			SetButton04(DirectCast(btn, ButtonNC))
-			btn = GetButton122()
+			Button042 = DirectCast(btn, ButtonNC)
+			btn = Button122
 			WireButtonClick(btn)
-			SetButton122(DirectCast(btn, ButtonNC))
+			Button122 = DirectCast(btn, ButtonNC)
 			btn = GetButton07()
 			WireButtonClick(btn)
-			SetButton072(DirectCast(btn, ButtonNC))
+			Button07 = DirectCast(btn, ButtonNC)
 			btn = GetButton112()
 			WireButtonClick(btn)
-			SetButton112(DirectCast(btn, ButtonNC))
+			Button112 = DirectCast(btn, ButtonNC)
 			btn = GetButton09()
 			WireButtonClick(btn)
-			SetButton092(DirectCast(btn, ButtonNC))
+			Button09 = DirectCast(btn, ButtonNC)
 			btn = GetButton10()
 			WireButtonClick(btn)
-			SetButton10(DirectCast(btn, ButtonNC))
-			btn = GetButton052()
+			button10 = DirectCast(btn, ButtonNC)
+			btn = Button052
 			WireButtonClick(btn)
-			SetButton05(DirectCast(btn, ButtonNC))
-			btn = GetButton082()
+			Button052 = DirectCast(btn, ButtonNC)
+			btn = Button082
 			WireButtonClick(btn)
-			SetButton082(DirectCast(btn, ButtonNC))
+			Button082 = DirectCast(btn, ButtonNC)
 			btn = GetButton03()
 			WireButtonClick(btn)
-			SetButton03(DirectCast(btn, ButtonNC))
+			Button03 = DirectCast(btn, ButtonNC)
 			btn = GetButtonNC3()
 			WireButtonClick(btn)
-			SetButtonNC3(DirectCast(btn, ButtonNC))
+			ButtonNC3 = DirectCast(btn, ButtonNC)
 			btn = GetButtonNC1()
 			WireButtonClick(btn)
-			SetButtonNC1(DirectCast(btn, ButtonNC))
+			buttonNC1 = DirectCast(btn, ButtonNC)
 			btn = GetButtonNC8()
 			WireButtonClick(btn)
-			SetButtonNC8(DirectCast(btn, ButtonNC))
+			ButtonNC8 = DirectCast(btn, ButtonNC)
 			btn = GetButtonControl32()
 			WireButtonClick(btn)
-			SetButtonControl332(DirectCast(btn, ButtonNC))
-			btn = GetButtonNC4()
+			ButtonControl32 = DirectCast(btn, ButtonNC)
+			btn = ButtonNC4
 			WireButtonClick(btn)
-			SetButtonNC4(DirectCast(btn, ButtonNC))
-			btn = GetButtonNC2()
+			ButtonNC4 = DirectCast(btn, ButtonNC)
+			btn = ButtonNC2
 			WireButtonClick(btn)
-			SetButtonNC2(DirectCast(btn, ButtonNC))
-			btn = GetButtonNC9()
+			ButtonNC2 = DirectCast(btn, ButtonNC)
+			btn = ButtonNC9
 			WireButtonClick(btn)
-			SetButtonNC9(DirectCast(btn, ButtonNC))
+			ButtonNC9 = DirectCast(btn, ButtonNC)
 			btn = GetButtonControl28()
 			WireButtonClick(btn)
-			SetButtonControl29(DirectCast(btn, ButtonNC))
+			ButtonControl28 = DirectCast(btn, ButtonNC)
 			split = GetSplitButton1()
 			ConfigureLineGroups(split, _boxPlot.Box.Side(0).ConnectBetween.Line)
-			SetSplitButton13(split)
+			SplitButton1 = split
 			split = GetSplitButton2()
 			ConfigureLineGroups(split, _boxPlot.Box.ConnectBetween50.Line)
-			SetSplitButton2(split)
+			SplitButton2 = split
 			split = GetSplitButton3()
 			ConfigureLineGroups(split, _boxPlot.Box.Side(1).ConnectBetween.Line)
-			SetSplitButton3(split)
+			SplitButton3 = split
 			split = GetSplitButtonControl30()
 			ConfigureLineGroups(split, _boxPlot.Box.ConnectBetweenMeans.Line)
-			SetSplitButtonControl31(split)
-			btn = GetButtonNC5()
+			SplitButtonControl30 = split
+			btn = ButtonNC5
 			WireButtonClick(btn)
-			SetButtonNC5(DirectCast(btn, ButtonNC))
-			btn = GetButtonNC7()
+			ButtonNC5 = DirectCast(btn, ButtonNC)
+			btn = ButtonNC7
 			WireButtonClick(btn)
-			SetButtonNC7(DirectCast(btn, ButtonNC))
-			btn = GetButtonNC6()
+			ButtonNC7 = DirectCast(btn, ButtonNC)
+			btn = ButtonNC6
 			WireButtonClick(btn)
-			SetButtonNC6(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot42()
+			ButtonNC6 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot42
 			WireButtonClick(btn)
-			SetButtonSlot4(DirectCast(btn, ButtonNC))
-			btn = GetButtonSlot3()
+			ButtonSlot42 = DirectCast(btn, ButtonNC)
+			btn = ButtonSlot3
 			WireButtonClick(btn)
-			SetButtonSlot3(DirectCast(btn, ButtonNC))
-			btn = GetButton3()
+			ButtonSlot3 = DirectCast(btn, ButtonNC)
+			btn = Button3
 			WireButtonClick(btn)
-			SetButton43(DirectCast(btn, ButtonNC))
-			btn = GetButton1()
+			Button3 = DirectCast(btn, ButtonNC)
+			btn = button1
 			WireButtonClick(btn)
-			SetButton24(DirectCast(btn, ButtonNC))
-			txt = GetTextBox7()
+			button1 = DirectCast(btn, ButtonNC)
+			txt = TextBox7
 			SetTextBoxValue(0, txt, _boxPlot.HP.BinIntMinStr)
-			SetTextBox8(txt)
-			txt = GetTextBox3()
+			TextBox7 = txt
+			txt = TextBox3
 			SetTextBoxValue(0, txt, _boxPlot.HP.BinNumMinStr)
-			SetTextBox4(txt)
-			txt = GetTextBox5()
+			TextBox3 = txt
+			txt = TextBox5
 			SetTextBoxValue(0, txt, _boxPlot.HP.BinNumMaxStr)
-			SetTextBox6(txt)
-			btn = GetButton062()
+			TextBox5 = txt
+			btn = Button062
 			WireButtonClick(btn)
-			SetButton06(DirectCast(btn, ButtonNC))
-			btn = GetButton15()
+			Button062 = DirectCast(btn, ButtonNC)
+			btn = Button15
 			WireButtonClick(btn)
-			SetButton152(DirectCast(btn, ButtonNC))
-			btn = GetButton02()
+			Button15 = DirectCast(btn, ButtonNC)
+			btn = Button02
 			WireButtonClick(btn)
-			SetButton02(DirectCast(btn, ButtonNC))
-			btn = GetButton01()
+			Button02 = DirectCast(btn, ButtonNC)
+			btn = Button01
 			WireButtonClick(btn)
-			SetButton012(DirectCast(btn, ButtonNC))
-			btn = GetButton13()
+			Button01 = DirectCast(btn, ButtonNC)
+			btn = Button13
 			WireButtonClick(btn)
-			SetButton132(DirectCast(btn, ButtonNC))
-			btn = GetButton143()
+			Button13 = DirectCast(btn, ButtonNC)
+			btn = Button143
 			WireButtonClick(btn)
-			SetButton143(DirectCast(btn, ButtonNC))
+			Button143 = DirectCast(btn, ButtonNC)
 			' These four text boxes are emptied on every load rather than filled from _boxPlot.
 			' LoadLines(0) runs after them.
-			txt = get_TextBoxFour()
+			txt = TextBoxFour
 			SetTextBoxValue(0, txt, "")
-			set_TextBoxFour(txt)
-			txt = get_TextBoxTwo()
+			TextBoxFour = txt
+			txt = TextBoxTwo
 			SetTextBoxValue(0, txt, "")
-			set_TextBoxTwo(txt)
-			txt = get_TextBoxThree()
+			TextBoxTwo = txt
+			txt = TextBoxThree
 			SetTextBoxValue(0, txt, "")
-			set_TextBoxThree(txt)
-			txt = get_TextBoxOne()
+			TextBoxThree = txt
+			txt = TextBoxOne
 			SetTextBoxValue(0, txt, "")
-			set_TextBoxOne(txt)
+			TextBoxOne = txt
 			LoadLines(0)
-			split = get_SplitButton()
+			split = SplitButton
 			' Only Line(1) is applied to this split button, and only after LoadLines(0).
 			ConfigureLineGroups(split, _boxPlot.Line(1).Line)
-			set_SplitButton(split)
+			SplitButton = split
 
-			chk = GetCheckBox133()
-			ctl2 = GetSplitButton6()
+			chk = CheckBox133
+			ctl2 = SplitButton6
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Axis(0).GridMajor.Active)
-			SetSplitButton6(DirectCast(ctl2, SplitButton))
-			SetCheckBox132(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox152()
-			ctl2 = GetSplitButton5()
+			SplitButton6 = DirectCast(ctl2, SplitButton)
+			CheckBox133 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox152
+			ctl2 = SplitButton5
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Axis(0).GridMinor.Active)
-			SetSplitButton5(DirectCast(ctl2, SplitButton))
-			SetCheckBox15(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox142()
-			ctl2 = GetPanelNC14()
+			SplitButton5 = DirectCast(ctl2, SplitButton)
+			CheckBox152 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox142
+			ctl2 = panelNC14
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.GridLine1(1).Active)
-			SetPanelNC14(DirectCast(ctl2, PanelNC))
-			SetCheckBox14(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox12()
-			ctl2 = GetPanelNC13()
+			panelNC14 = DirectCast(ctl2, PanelNC)
+			CheckBox142 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox12
+			ctl2 = PanelNC13
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.GridLine2(1).Active)
-			SetPanelNC132(DirectCast(ctl2, PanelNC))
-			SetCheckBox123(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox102()
-			ctl2 = GetSplitButton9()
+			PanelNC13 = DirectCast(ctl2, PanelNC)
+			CheckBox12 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox102
+			ctl2 = SplitButton9
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Axis(3).GridMajor.Active)
-			SetSplitButton9(DirectCast(ctl2, SplitButton))
-			SetCheckBox10(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBoxNC24()
-			ctl2 = GetSplitButton26()
+			SplitButton9 = DirectCast(ctl2, SplitButton)
+			CheckBox102 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBoxNC24
+			ctl2 = SplitButton26
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.Axis(3).GridMinor.Active)
-			SetSplitButton27(DirectCast(ctl2, SplitButton))
-			SetCheckBoxNC25(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox113()
-			ctl2 = GetPanelNC12()
+			SplitButton26 = DirectCast(ctl2, SplitButton)
+			CheckBoxNC24 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox113
+			ctl2 = PanelNC12
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.GridLine1(0).Active)
-			SetPanelNC122(DirectCast(ctl2, PanelNC))
-			SetCheckBox112(DirectCast(chk, CheckBoxNC))
-			chk = GetCheckBox162()
-			ctl2 = GetPanelNC152()
+			PanelNC12 = DirectCast(ctl2, PanelNC)
+			CheckBox113 = DirectCast(chk, CheckBoxNC)
+			chk = CheckBox162
+			ctl2 = PanelNC152
 			SetControlEnabledOnCheck(chk, ctl2, _boxPlot.GridLine2(0).Active)
-			SetPanelNC15(DirectCast(ctl2, PanelNC))
-			SetCheckBox16(DirectCast(chk, CheckBoxNC))
-			split = GetSplitButton6()
+			PanelNC152 = DirectCast(ctl2, PanelNC)
+			CheckBox162 = DirectCast(chk, CheckBoxNC)
+			split = SplitButton6
 			ConfigureLineGroups(split, _boxPlot.Axis(0).GridMajor.Line)
-			SetSplitButton6(split)
-			split = GetSplitButton5()
+			SplitButton6 = split
+			split = SplitButton5
 			ConfigureLineGroups(split, _boxPlot.Axis(0).GridMinor.Line)
-			SetSplitButton5(split)
-			split = GetSplitButton4()
+			SplitButton5 = split
+			split = SplitButton4
 			ConfigureLineGroups(split, _boxPlot.GridLine1(1).Line)
-			SetSplitButton4(split)
-			split = GetSplitButton32()
+			SplitButton4 = split
+			split = SplitButton32
 			ConfigureLineGroups(split, _boxPlot.GridLine2(1).Line)
-			SetSplitButton32(split)
-			split = GetSplitButton9()
+			SplitButton32 = split
+			split = SplitButton9
 			ConfigureLineGroups(split, _boxPlot.Axis(3).GridMajor.Line)
-			SetSplitButton9(split)
-			split = GetSplitButton26()
+			SplitButton9 = split
+			split = SplitButton26
 			ConfigureLineGroups(split, _boxPlot.Axis(3).GridMinor.Line)
-			SetSplitButton27(split)
-			split = GetSplitButton8()
+			SplitButton26 = split
+			split = SplitButton8
 			ConfigureLineGroups(split, _boxPlot.GridLine1(0).Line)
-			SetSplitButton8(split)
-			split = GetSplitButton7()
+			SplitButton8 = split
+			split = SplitButton7
 			ConfigureLineGroups(split, _boxPlot.GridLine2(0).Line)
-			SetSplitButton7(split)
+			SplitButton7 = split
 
 			' PlotWidth 1 collapses the panels. The image choice below is a separate test: 0 shows
 			' the expand image, and any other value, including 1, shows the collapse image.
 			Dim isCollapsed As Boolean = Reporting.GlobalSettings.PlotWidth = 1
-			btn = get_RunButton()
-			Dim curvedPanel As Panel = get_CurvedPanel()
-			Dim legendPanel As Panel = get_LegendPanel()
-			Dim contentSplit As SplitContainer = get_ContentSplit()
+			btn = RunButton
+			Dim curvedPanel As Panel = CurvedPanel
+			Dim legendPanel As Panel = LegendPanel
+			Dim contentSplit As SplitContainer = ContentSplit
 			Reporting.ChartHelpers.TogglePanelCollapse(isCollapsed, btn, curvedPanel, legendPanel, contentSplit)
-			set_ContentSplit(contentSplit)
-			set_LegendPanel(DirectCast(legendPanel, PanelNC))
-			set_CurvedPanel(DirectCast(curvedPanel, PanelCurvedNC))
-			set_RunButton(DirectCast(btn, ButtonNC))
+			ContentSplit = contentSplit
+			LegendPanel = DirectCast(legendPanel, PanelNC)
+			CurvedPanel = DirectCast(curvedPanel, PanelCurvedNC)
+			RunButton = DirectCast(btn, ButtonNC)
 			Dim plotWidth As Integer = Reporting.GlobalSettings.PlotWidth
 			If plotWidth = 0 Then
-				get_RunButton().Image = Reporting.ImageFactory.ScaleImage(Reporting.ImageResources.Panel_Expand_Dark, 1.0, True)
+				RunButton.Image = Reporting.ImageFactory.ScaleImage(Reporting.ImageResources.Panel_Expand_Dark, 1.0, True)
 			Else
-				get_RunButton().Image = Reporting.ImageFactory.ScaleImage(Reporting.ImageResources.Panel_Collapse_Dark, 1.0, True)
+				RunButton.Image = Reporting.ImageFactory.ScaleImage(Reporting.ImageResources.Panel_Collapse_Dark, 1.0, True)
 			End If
 			' The axis scale handlers run last, after every axis combo and check box is loaded.
 			' They run for axes 0 and 1 only.

@@ -13,25 +13,25 @@ Partial Public NotInheritable Class BoxPlotFrm
       Select Case _boxPlot.Box.NumSections
          Case 0
 
-            GetPanel22().Visible = False
-            GetPanelNC72().Visible = False
-            GetPanel6().Visible = False
-            GetPanel72().Visible = False
-            GetPanelNC25().Visible = False
-            GetPanelNC9().Visible = False
-            GetPanel92().Visible = False
-            GetPanel12().Visible = False
+            Panel22.Visible = False
+            panelNC72.Visible = False
+            Panel6.Visible = False
+            Panel72.Visible = False
+            panelNC25.Visible = False
+            PanelNC9.Visible = False
+            Panel92.Visible = False
+            Panel12.Visible = False
 
          Case 1
 
-            GetPanel22().Visible = True
-            GetPanelNC72().Visible = True
-            GetPanel6().Visible = True
-            GetPanel72().Visible = True
-            GetPanelNC25().Visible = True
-            GetPanelNC9().Visible = True
-            GetPanel92().Visible = True
-            GetPanel12().Visible = True
+            Panel22.Visible = True
+            panelNC72.Visible = True
+            Panel6.Visible = True
+            Panel72.Visible = True
+            panelNC25.Visible = True
+            PanelNC9.Visible = True
+            Panel92.Visible = True
+            Panel12.Visible = True
 
       End Select
    End Sub

@@ -14,27 +14,19 @@ Partial Public NotInheritable Class BoxPlotFrm
     ''' </summary>
     Friend WithEvents _label2b As RenlevoControls.LabelNC
     Friend WithEvents _label3b As RenlevoControls.LabelNC
-    Friend WithEvents _label14 As RenlevoControls.LabelNC
-    Friend WithEvents _label47 As RenlevoControls.LabelNC
     Friend WithEvents _label48 As RenlevoControls.LabelNC
     Friend WithEvents _label49 As RenlevoControls.LabelNC
     Friend WithEvents _label46 As RenlevoControls.LabelNC
-    Friend WithEvents _panelNC129 As RenlevoControls.PanelNC
     Friend WithEvents _btnAddComment As RenlevoControls.ButtonNC
-    Friend WithEvents _panelNC131 As RenlevoControls.PanelNC
     Friend WithEvents _btnCommentFont As RenlevoControls.ButtonNC
     Friend WithEvents _textBoxComment As RenlevoControls.TextBoxNC
     Friend WithEvents _textBoxCommentLocationH As RenlevoControls.TextBoxNC
     Friend WithEvents _textBoxCommentLocationV As RenlevoControls.TextBoxNC
     Friend WithEvents _spinCommentAngle As RenlevoControls.SpinBoxNC
-    Friend WithEvents _label170 As RenlevoControls.LabelNC
     Friend WithEvents _spinCommentShiftV As RenlevoControls.SpinBoxNC
     Friend WithEvents _spinCommentShiftH As RenlevoControls.SpinBoxNC
-    Friend WithEvents _label172 As RenlevoControls.LabelNC
     Friend WithEvents _btnAddSymbol As RenlevoControls.ButtonNC
-    Friend WithEvents _panelNC73 As RenlevoControls.PanelNC
     Friend WithEvents _label50 As RenlevoControls.LabelNC
-    Friend WithEvents _label51 As RenlevoControls.LabelNC
     Friend WithEvents _textBoxRefSymbolY As RenlevoControls.TextBoxNC
     Friend WithEvents _label53 As RenlevoControls.LabelNC
     Friend WithEvents _textBoxRefSymbolX As RenlevoControls.TextBoxNC
@@ -50,31 +42,17 @@ Partial Public NotInheritable Class BoxPlotFrm
     ''' </summary>
     Friend WithEvents _tabPage16b As System.Windows.Forms.TabPage
     Friend WithEvents _panel2b As RenlevoControls.PanelNC
-    Friend WithEvents _headingUnderline38 As RenlevoControls.HeadingUnderline
     Friend WithEvents _btnGLabelShift As RenlevoControls.ButtonNC
     Friend WithEvents _panel5b As RenlevoControls.PanelNC
-    Friend WithEvents _label179 As RenlevoControls.LabelNC
-    Friend WithEvents _label180 As RenlevoControls.LabelNC
     Friend WithEvents _spinGLabelSymbolSize As RenlevoControls.SpinBoxNC
-    Friend WithEvents _headingUnderline39 As RenlevoControls.HeadingUnderline
-    Friend WithEvents _label173 As RenlevoControls.LabelNC
     Friend WithEvents _comboGLabelColorSource As RenlevoControls.ComboBoxNC
     ''' <summary>
     ''' Same rule as above: this page shows only once added to a TabControl.
     ''' </summary>
     Friend WithEvents _tabPage17b As System.Windows.Forms.TabPage
-    Friend WithEvents _panelNC78 As RenlevoControls.PanelNC
-    Friend WithEvents _tabPage18 As System.Windows.Forms.TabPage
-    Friend WithEvents _panelNC82 As RenlevoControls.PanelNC
-    Friend WithEvents _panel13 As RenlevoControls.PanelNC
-    Friend WithEvents _label202 As RenlevoControls.LabelNC
     Friend WithEvents _comboVLabelColorSource As RenlevoControls.ComboBoxNC
     Friend WithEvents _btnVLabelShift As RenlevoControls.ButtonNC
     Friend WithEvents _btnVLabelFont As RenlevoControls.ButtonNC
-    Friend WithEvents _headingUnderline60 As RenlevoControls.HeadingUnderline
-    Friend WithEvents _panel16 As RenlevoControls.PanelNC
-    Friend WithEvents _label208 As RenlevoControls.LabelNC
-    Friend WithEvents _comboSLabelColorSource As RenlevoControls.ComboBoxNC
 #End Region
 #End Region
 

@@ -19,16 +19,16 @@ Partial Public NotInheritable Class BoxPlotFrm
 		' Every optional panel starts out visible only for Slot6, where all six stay shown. The
 		' Select Case below then turns on the one panel that matches any other plot type.
 		_isMeansPlot = (_boxPlot.PlotType = LegendDrawing.PlotKind.Slot6)
-		GetPanel172().Visible = _isMeansPlot
-		GetPanelControl22().Visible = _isMeansPlot
-		GetPanel16().Visible = _isMeansPlot
-		GetPanel192().Visible = _isMeansPlot
-		GetPanel132().Visible = _isMeansPlot
-		GetPanel20().Visible = _isMeansPlot
+		Panel172.Visible = _isMeansPlot
+		PanelControl22.Visible = _isMeansPlot
+		Panel16.Visible = _isMeansPlot
+		Panel192.Visible = _isMeansPlot
+		Panel132.Visible = _isMeansPlot
+		_panel20.Visible = _isMeansPlot
 		
 		Select Case _boxPlot.PlotType
 			Case LegendDrawing.PlotKind.Slot0
-				GetPanel172().Visible = True
+				Panel172.Visible = True
 				_xLabel = StringTable.ReadString(120006)
 				_yLabel = StringTable.ReadString(120013)
 				
@@ -37,42 +37,42 @@ Partial Public NotInheritable Class BoxPlotFrm
 				_yLabel = StringTable.ReadString(120037)
 				
 			Case LegendDrawing.PlotKind.Slot2
-				GetPanelControl22().Visible = True
+				PanelControl22.Visible = True
 				_xLabel = StringTable.ReadString(120048)
 				_yLabel = StringTable.ReadString(39416)
 				
 			Case LegendDrawing.PlotKind.Slot4
-				GetPanel16().Visible = True
+				Panel16.Visible = True
 				' For Slot4 with one factor, PanelControl2 is also hidden.
-				If _boxPlot.NumFactors = 1 Then GetPanelControl2().Visible = False
+				If _boxPlot.NumFactors = 1 Then PanelControl2.Visible = False
 				_xLabel = StringTable.ReadString(120055)
 				_yLabel = StringTable.ReadString(120062)
 				
 			Case LegendDrawing.PlotKind.Slot1
-				GetPanel192().Visible = True
+				Panel192.Visible = True
 				_xLabel = StringTable.ReadString(120069)
 				_yLabel = StringTable.ReadString(120078)
 				
 			Case LegendDrawing.PlotKind.Slot3
-				GetPanel132().Visible = True
+				Panel132.Visible = True
 				_xLabel = StringTable.ReadString(120095)
 				_yLabel = StringTable.ReadString(120104)
 				
 			Case LegendDrawing.PlotKind.Slot5
-				GetPanel20().Visible = True
+				_panel20.Visible = True
 				_xLabel = StringTable.ReadString(120113)
 				_yLabel = StringTable.ReadString(120120)
 				
 		End Select
 		
 		If _boxPlot.NumFactors = 1 Then
-			GetCheckBoxSlot100().Text = StringTable.ReadString(31164)
-			GetHeadingUnderlineSlot39().LabelText = StringTable.ReadString(30546)
-			GetHeadingUnderlineSlot33().LabelText = StringTable.ReadString(31207)
-			get_TabPageTwo().Text = StringTable.ReadString(26756)
+			CheckBoxSlot100.Text = StringTable.ReadString(31164)
+			HeadingUnderlineSlot39.LabelText = StringTable.ReadString(30546)
+			HeadingUnderlineSlot33.LabelText = StringTable.ReadString(31207)
+			TabPageTwo.Text = StringTable.ReadString(26756)
 			
-			GetPanelNC162().Visible = False
-			GetPanelControl5().Visible = False
+			PanelNC162.Visible = False
+			PanelControl5.Visible = False
 			GetButtonNC3().Visible = False
 			GetButtonNC1().Visible = False
 			GetButtonNC8().Visible = False
@@ -82,16 +82,16 @@ Partial Public NotInheritable Class BoxPlotFrm
 			GetSplitButton3().Visible = True
 			GetSplitButtonControl30().Visible = True
 			
-			GetLabelNC22().Visible = False
+			LabelNC22.Visible = False
 			GetSpinBoxNC5().Visible = False
 		Else
-			GetCheckBoxSlot100().Text = StringTable.ReadString(85256)
-			GetHeadingUnderlineSlot39().LabelText = StringTable.ReadString(79383)
-			GetHeadingUnderlineSlot33().LabelText = StringTable.ReadString(79352)
-			get_TabPageTwo().Text = StringTable.ReadString(89439)
+			CheckBoxSlot100.Text = StringTable.ReadString(85256)
+			HeadingUnderlineSlot39.LabelText = StringTable.ReadString(79383)
+			HeadingUnderlineSlot33.LabelText = StringTable.ReadString(79352)
+			TabPageTwo.Text = StringTable.ReadString(89439)
 			
-			GetPanelNC162().Visible = True
-			GetPanelControl5().Visible = True
+			PanelNC162.Visible = True
+			PanelControl5.Visible = True
 			
 			GetSplitButton1().Visible = False
 			GetSplitButton2().Visible = False
@@ -107,13 +107,13 @@ Partial Public NotInheritable Class BoxPlotFrm
 			GetCheckBoxNC8().Location = GetCheckBoxNC3().Location
 			GetCheckBoxNC7().Location = GetCheckBoxNC2().Location
 			GetCheckBoxNC1().Location = GetCheckBoxNC9().Location
-			GetCheckBoxControl34().Location = GetCheckBoxControl26().Location
-			GetButtonNC3().Location = GetButtonNC4().Location
-			GetButtonNC1().Location = GetButtonNC2().Location
-			GetButtonNC8().Location = GetButtonNC9().Location
+			CheckBoxControl34.Location = CheckBoxControl26.Location
+			GetButtonNC3().Location = ButtonNC4.Location
+			GetButtonNC1().Location = ButtonNC2.Location
+			GetButtonNC8().Location = ButtonNC9.Location
 			GetButtonControl32().Location = GetButtonControl28().Location
 			
-			GetLabelNC22().Visible = True
+			LabelNC22.Visible = True
 			GetSpinBoxNC5().Visible = True
 		End If
 		
@@ -151,7 +151,7 @@ Partial Public NotInheritable Class BoxPlotFrm
 				End Select
 				GetCheckBoxNC1().Text = StringTable.ReadString(120254)
 				GetCheckBoxNC1().Tag = 452
-				GetCheckBoxControl34().Visible = False
+				CheckBoxControl34.Visible = False
 				' This runs after the factor-count block, so for these input types it hides
 				' ButtonControl32 and SplitButtonControl30 even when that block just made one of
 				' them visible.
@@ -162,13 +162,13 @@ Partial Public NotInheritable Class BoxPlotFrm
 				GetCheckBoxNC3().Tag = 453
 				GetCheckBoxNC9().Text = StringTable.ReadString(120254)
 				GetCheckBoxNC9().Tag = 454
-				GetCheckBoxControl26().Visible = False
+				CheckBoxControl26.Visible = False
 				GetButtonControl28().Visible = False
 				
-				GetCheckBoxNC4().Text = StringTable.ReadString(120279)
-				GetCheckBoxNC4().Tag = 455
-				GetCheckBoxNC5().Text = StringTable.ReadString(120310)
-				GetCheckBoxNC5().Tag = 457
+				CheckBoxNC4.Text = StringTable.ReadString(120279)
+				CheckBoxNC4.Tag = 455
+				CheckBoxNC5.Text = StringTable.ReadString(120310)
+				CheckBoxNC5.Tag = 457
 				
 				
 		End Select
@@ -177,7 +177,7 @@ Partial Public NotInheritable Class BoxPlotFrm
 		' The title joins the plot title, a separator string and a string that depends on the
 		' factor count.
 		Me.Text = _boxPlot.PlotTitle & StringTable.ReadString(82976) & If(_boxPlot.NumFactors = 1, StringTable.ReadString(83042), StringTable.ReadString(82997))
-		get_ExitMenuItem().Text = _boxPlot.PlotTitle & StringTable.ReadString(83085)
+		ExitMenuItem.Text = _boxPlot.PlotTitle & StringTable.ReadString(83085)
 		
 	End Sub
 	
@@ -284,15 +284,15 @@ Partial Public NotInheritable Class BoxPlotFrm
 		
 		' Only the Y flags drive buttons here; the X flags are stored but not used in this method.
 		If _yMajorTicks = 0 Then
-			GetButtonSlot20().Enabled = False
+			ButtonSlot20.Enabled = False
 		Else
-			GetButtonSlot20().Enabled = True
+			ButtonSlot20.Enabled = True
 		End If
 		
 		If _yMinorTicks = 0 Then
-			GetButtonSlot13().Enabled = False
+			ButtonSlot13.Enabled = False
 		Else
-			GetButtonSlot13().Enabled = True
+			ButtonSlot13.Enabled = True
 		End If
 		
 	End Sub

@@ -12,10 +12,10 @@ Partial Public NotInheritable Class BoxPlotFrm
       ' slots 1 to NumSegments, so NumSegments must be exactly 15: fewer makes the writes go out
       ' of range, more leaves unset slots that the loop dereferences.
       ReDim _segmentChecks(_boxPlot.PTile.NumSegments)
-      _segmentChecks(1) = GetCheckBoxControl27()
-      _segmentChecks(2) = GetCheckBoxControl16()
-      _segmentChecks(3) = GetCheckBoxControl09()
-      _segmentChecks(4) = GetCheckBoxControl02()
+      _segmentChecks(1) = CheckBoxControl27
+      _segmentChecks(2) = CheckBoxControl16
+      _segmentChecks(3) = CheckBoxControl09
+      _segmentChecks(4) = CheckBoxControl02
       _segmentChecks(5) = CheckBox7
       _segmentChecks(6) = CheckBox6
       _segmentChecks(7) = CheckBox5
@@ -23,15 +23,15 @@ Partial Public NotInheritable Class BoxPlotFrm
       _segmentChecks(9) = CheckBox3
       _segmentChecks(10) = CheckBox2
       _segmentChecks(11) = CheckBox1
-      _segmentChecks(12) = GetCheckBoxSlot10()
-      _segmentChecks(13) = GetCheckBoxSlot9()
-      _segmentChecks(14) = GetCheckBoxSlot8()
-      _segmentChecks(15) = GetCheckBoxSlot7()
+      _segmentChecks(12) = CheckBoxSlot10
+      _segmentChecks(13) = CheckBoxSlot9
+      _segmentChecks(14) = CheckBoxSlot8
+      _segmentChecks(15) = CheckBoxSlot7
       ReDim _segmentLabels(_boxPlot.PTile.NumSegments)
-      _segmentLabels(1) = GetLabelControl29()
-      _segmentLabels(2) = GetLabelControl18()
-      _segmentLabels(3) = GetLabelControl11()
-      _segmentLabels(4) = GetLabelControl04()
+      _segmentLabels(1) = LabelControl29
+      _segmentLabels(2) = LabelControl18
+      _segmentLabels(3) = LabelControl11
+      _segmentLabels(4) = LabelControl04
       _segmentLabels(5) = Label8
       _segmentLabels(6) = Label7
       _segmentLabels(7) = Label6
@@ -40,14 +40,14 @@ Partial Public NotInheritable Class BoxPlotFrm
       _segmentLabels(10) = Label3
       _segmentLabels(11) = Label2
       _segmentLabels(12) = Label1
-      _segmentLabels(13) = GetLabelSlot7()
-      _segmentLabels(14) = GetLabelSlot62()
-      _segmentLabels(15) = GetLabelSlot52()
+      _segmentLabels(13) = LabelSlot7
+      _segmentLabels(14) = LabelSlot62
+      _segmentLabels(15) = LabelSlot52
       ReDim _segmentValueSpins(_boxPlot.PTile.NumSegments)
-      _segmentValueSpins(1) = GetSpinBoxControl30()
-      _segmentValueSpins(2) = GetSpinBoxControl19()
-      _segmentValueSpins(3) = GetSpinBoxControl12()
-      _segmentValueSpins(4) = GetSpinBoxControl05()
+      _segmentValueSpins(1) = SpinBoxControl30
+      _segmentValueSpins(2) = SpinBoxControl19
+      _segmentValueSpins(3) = SpinBoxControl12
+      _segmentValueSpins(4) = SpinBoxControl05
       _segmentValueSpins(5) = SpinBox15
       _segmentValueSpins(6) = SpinBox13
       _segmentValueSpins(7) = SpinBox11
@@ -56,14 +56,14 @@ Partial Public NotInheritable Class BoxPlotFrm
       _segmentValueSpins(10) = SpinBox5
       _segmentValueSpins(11) = SpinBox3
       _segmentValueSpins(12) = SpinBox1
-      _segmentValueSpins(13) = GetSpinBoxSlot8()
-      _segmentValueSpins(14) = GetSpinBoxSlot6()
-      _segmentValueSpins(15) = GetSpinBoxSlot4()
+      _segmentValueSpins(13) = SpinBoxSlot8
+      _segmentValueSpins(14) = SpinBoxSlot6
+      _segmentValueSpins(15) = SpinBoxSlot4
       ReDim _segmentScaleSpins(_boxPlot.PTile.NumSegments)
-      _segmentScaleSpins(1) = GetSpinBoxControl32()
-      _segmentScaleSpins(2) = GetSpinBoxControl21()
-      _segmentScaleSpins(3) = GetSpinBoxControl14()
-      _segmentScaleSpins(4) = GetSpinBoxControl07()
+      _segmentScaleSpins(1) = SpinBoxControl32
+      _segmentScaleSpins(2) = SpinBoxControl21
+      _segmentScaleSpins(3) = SpinBoxControl14
+      _segmentScaleSpins(4) = SpinBoxControl07
       _segmentScaleSpins(5) = SpinBox16
       _segmentScaleSpins(6) = SpinBox14
       _segmentScaleSpins(7) = SpinBox12
@@ -72,15 +72,15 @@ Partial Public NotInheritable Class BoxPlotFrm
       _segmentScaleSpins(10) = SpinBox6
       _segmentScaleSpins(11) = SpinBox4
       _segmentScaleSpins(12) = SpinBox2
-      _segmentScaleSpins(13) = GetSpinBoxSlot9()
-      _segmentScaleSpins(14) = GetSpinBoxSlot7()
-      _segmentScaleSpins(15) = GetSpinBoxSlot5()
+      _segmentScaleSpins(13) = SpinBoxSlot9
+      _segmentScaleSpins(14) = SpinBoxSlot7
+      _segmentScaleSpins(15) = SpinBoxSlot5
       ReDim _segmentButtons(_boxPlot.PTile.NumSegments)
-      _segmentButtons(1) = GetButtonControl33()
-      _segmentButtons(2) = GetButtonControl22()
-      _segmentButtons(3) = GetButtonControl15()
-      _segmentButtons(4) = GetButtonControl08()
-      _segmentButtons(5) = GetButtonControl01()
+      _segmentButtons(1) = ButtonControl33
+      _segmentButtons(2) = ButtonControl22
+      _segmentButtons(3) = ButtonControl15
+      _segmentButtons(4) = ButtonControl08
+      _segmentButtons(5) = ButtonControl01
       _segmentButtons(6) = Button7
       _segmentButtons(7) = Button6
       _segmentButtons(8) = Button5
@@ -88,14 +88,14 @@ Partial Public NotInheritable Class BoxPlotFrm
       _segmentButtons(10) = Button3
       _segmentButtons(11) = Button2
       _segmentButtons(12) = Button1
-      _segmentButtons(13) = GetButtonSlot82()
-      _segmentButtons(14) = GetButtonSlot7()
-      _segmentButtons(15) = GetButtonSlot6()
+      _segmentButtons(13) = ButtonSlot82
+      _segmentButtons(14) = ButtonSlot7
+      _segmentButtons(15) = ButtonSlot6
       ReDim _segmentCombos(_boxPlot.PTile.NumSegments)
-      _segmentCombos(1) = GetComboBoxControl31()
-      _segmentCombos(2) = GetComboBoxControl20()
-      _segmentCombos(3) = GetComboBoxControl13()
-      _segmentCombos(4) = GetComboBoxControl06()
+      _segmentCombos(1) = ComboBoxControl31
+      _segmentCombos(2) = ComboBoxControl20
+      _segmentCombos(3) = ComboBoxControl13
+      _segmentCombos(4) = ComboBoxControl06
       _segmentCombos(5) = ComboBox8
       _segmentCombos(6) = ComboBox7
       _segmentCombos(7) = ComboBox6
@@ -104,14 +104,14 @@ Partial Public NotInheritable Class BoxPlotFrm
       _segmentCombos(10) = ComboBox3
       _segmentCombos(11) = ComboBox2
       _segmentCombos(12) = ComboBox1
-      _segmentCombos(13) = GetComboBoxSlot5()
-      _segmentCombos(14) = GetComboBoxSlot4()
-      _segmentCombos(15) = GetComboBoxSlot3()
+      _segmentCombos(13) = ComboBoxSlot5
+      _segmentCombos(14) = ComboBoxSlot4
+      _segmentCombos(15) = ComboBoxSlot3
       ReDim _segmentPanels(_boxPlot.PTile.NumSegments)
-      _segmentPanels(1) = GetPanelControl28()
-      _segmentPanels(2) = GetPanelControl17()
-      _segmentPanels(3) = GetPanelControl102()
-      _segmentPanels(4) = GetPanelControl03()
+      _segmentPanels(1) = PanelControl28
+      _segmentPanels(2) = PanelControl17
+      _segmentPanels(3) = PanelControl102
+      _segmentPanels(4) = PanelControl03
       _segmentPanels(5) = Panel8
       _segmentPanels(6) = Panel7
       _segmentPanels(7) = Panel6
@@ -120,9 +120,9 @@ Partial Public NotInheritable Class BoxPlotFrm
       _segmentPanels(10) = Panel3
       _segmentPanels(11) = Panel2
       _segmentPanels(12) = Panel1
-      _segmentPanels(13) = GetPanelSlot82()
-      _segmentPanels(14) = GetPanelSlot7()
-      _segmentPanels(15) = GetPanelSlot6()
+      _segmentPanels(13) = PanelSlot82
+      _segmentPanels(14) = PanelSlot7
+      _segmentPanels(15) = PanelSlot6
       Dim NoneStr As String = StringTable.ReadString(120341)
       ' The handlers are attached before LoadSegmentValues runs, so the values loaded below may
       ' already raise them.

@@ -374,10 +374,10 @@ Partial Public NotInheritable Class BoxPlotFrm
             AddHandler RadioButtonTen.CheckedChanged, AddressOf LegendPositionChanged
             AddHandler RadioButtonNine.CheckedChanged, AddressOf LegendPositionChanged
             AddHandler RadioButtonEight.CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonSlot40().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonSlot38().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonSlot36().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonSlot34().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonSlot40.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonSlot38.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonSlot36.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonSlot34.CheckedChanged, AddressOf LegendPositionChanged
         End If
         ' An Inside value other than 0 or 1 changes no button.
         Select Case _boxPlot.Legend.Inside
@@ -410,13 +410,13 @@ Partial Public NotInheritable Class BoxPlotFrm
                     Case 11
                         RadioButtonFive.Checked = True
                     Case 13
-                        GetRadioButtonSlot40().Checked = True
+                        RadioButtonSlot40.Checked = True
                     Case 14
-                        GetRadioButtonSlot38().Checked = True
+                        RadioButtonSlot38.Checked = True
                     Case 15
-                        GetRadioButtonSlot36().Checked = True
+                        RadioButtonSlot36.Checked = True
                     Case 16
-                        GetRadioButtonSlot34().Checked = True
+                        RadioButtonSlot34.Checked = True
                 End Select
             ' Inside positions 0 to 5, 7, 10 and 12 have buttons. Any other position leaves the
             ' previous selection.

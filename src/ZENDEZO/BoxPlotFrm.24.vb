@@ -18,13 +18,13 @@ Partial Public NotInheritable Class BoxPlotFrm
                 ' with no selection gives scale 0.
                 Select Case _boxPlot.Axis(1).Scale
                     Case 1
-                        GetPanel23().Enabled = False
-                        GetButtonSlot22().Enabled = True
-                        GetButtonSlot28().Enabled = True
+                        panel23.Enabled = False
+                        ButtonSlot22.Enabled = True
+                        ButtonSlot28.Enabled = True
                     Case 2
-                        GetPanel23().Enabled = True
-                        GetButtonSlot22().Enabled = False
-                        GetButtonSlot28().Enabled = False
+                        panel23.Enabled = True
+                        ButtonSlot22.Enabled = False
+                        ButtonSlot28.Enabled = False
                 End Select
         End Select
 
@@ -35,7 +35,7 @@ Partial Public NotInheritable Class BoxPlotFrm
 
     Private Sub FillOrderList(ByVal selectedIndex As Integer)
 
-        GetListBox2().Items.Clear()
+        ListBox2.Items.Clear()
 
         ' The array upper bound is NumOrder, but 22 entries (0 to 21) are assigned, so NumOrder
         ' must be at least 21. SubOrder values must fall within 0 to 21.
@@ -67,17 +67,17 @@ Partial Public NotInheritable Class BoxPlotFrm
         ' The loop is inclusive, so NumOrderDisplayed is the last index. For example, 5 adds 6
         ' items.
         For I = 0 To _boxPlot.NumOrderDisplayed
-            GetListBox2().Items.Add(Plot(_boxPlot.SubOrder(I)))
+            ListBox2.Items.Add(Plot(_boxPlot.SubOrder(I)))
         Next
 
         ' This must be -1 or below the number of items added, or the list box throws.
-        GetListBox2().SelectedIndex = selectedIndex
+        ListBox2.SelectedIndex = selectedIndex
 
     End Sub
 
     Private Sub FillLegendList(ByVal selectedIndex As Integer)
 
-        GetListBox1().Items.Clear()
+        ListBox1.Items.Clear()
 
         ' Four labels are assigned, so NumEntryOrder must be at least 3, and EntryOrder values
         ' must fall within 0 to 3.
@@ -90,10 +90,10 @@ Partial Public NotInheritable Class BoxPlotFrm
         Dim I As Integer
         ' This is inclusive like FillOrderList, giving NumEntryOrder + 1 rows.
         For I = 0 To _boxPlot.Legend.NumEntryOrder
-            GetListBox1().Items.Add(Lab(_boxPlot.Legend.EntryOrder(I)))
+            ListBox1.Items.Add(Lab(_boxPlot.Legend.EntryOrder(I)))
         Next
 
-        GetListBox1().SelectedIndex = selectedIndex
+        ListBox1.SelectedIndex = selectedIndex
 
     End Sub
 

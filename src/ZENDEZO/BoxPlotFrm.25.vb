@@ -81,29 +81,29 @@ Partial Public NotInheritable Class BoxPlotFrm
     ''' </summary>
     Private Sub ApplyBinType()
         With _boxPlot
-            If GetRadioButton5().Checked Then
+            If RadioButton5.Checked Then
                 .HP.BinType = 0
-                GetPanel17().Enabled = False
-                GetPanel19().Enabled = False
-                GetLabel163().Enabled = True
+                Panel17.Enabled = False
+                Panel19.Enabled = False
+                Label163.Enabled = True
                 GetSpinBox9().Enabled = True
-            ElseIf GetRadioButton9().Checked Then
+            ElseIf RadioButton9.Checked Then
                 .HP.BinType = 1
-                GetPanel17().Enabled = True
-                GetPanel19().Enabled = False
+                Panel17.Enabled = True
+                Panel19.Enabled = False
                 ' Only written once the form is ready, so filling the spin box during load does
                 ' not overwrite the stored bin count. Abs turns a negative entry into a positive
                 ' count.
                 If _isReady Then
                     .HP.BinCountIn = Abs(CInt(GetSpinBox7().Value))
                 End If
-                GetLabel163().Enabled = False
+                Label163.Enabled = False
                 GetSpinBox9().Enabled = False
-            ElseIf GetRadioButton7().Checked Then
+            ElseIf RadioButton7.Checked Then
                 .HP.BinType = 2
-                GetPanel17().Enabled = False
-                GetPanel19().Enabled = True
-                GetLabel163().Enabled = False
+                Panel17.Enabled = False
+                Panel19.Enabled = True
+                Label163.Enabled = False
                 GetSpinBox9().Enabled = False
             End If
         End With
@@ -133,7 +133,7 @@ Partial Public NotInheritable Class BoxPlotFrm
             End If
         Next X
         ReDim _buttons(_buttonCount - 1)
-        _buttons(0) = GetButtonOrange52()
+        _buttons(0) = ButtonOrange52
         _buttons(1) = GetButtonOrange01()
         _buttons(2) = GetButtonOrange12()
         _buttons(3) = ResetButton
@@ -144,17 +144,17 @@ Partial Public NotInheritable Class BoxPlotFrm
         _buttons(8) = SaveButton
         _buttons(9) = HelpButton
         _buttons(10) = PrintButton
-        _buttons(11) = GetButtonOrange4()
+        _buttons(11) = ButtonOrange4
         _buttons(12) = CloseButton2
         _buttons(13) = RefreshButton
         _buttons(14) = ImportButton
-        _buttons(15) = GetButtonOrange1()
+        _buttons(15) = ButtonOrange1
         _buttons(16) = ExportButton
-        _buttons(17) = GetButtonOrange2()
+        _buttons(17) = ButtonOrange2
         ' A simulated left click opens the page for the current plot type. Other plot types select
         ' nothing.
         Select Case _boxPlot.PlotType
-            Case LegendDrawing.PlotKind.Slot6 : SelectButton(GetButtonOrange52(), New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+            Case LegendDrawing.PlotKind.Slot6 : SelectButton(ButtonOrange52, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
             Case LegendDrawing.PlotKind.Slot0 : SelectButton(GetButtonOrange01(), New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
             Case LegendDrawing.PlotKind.Slot2 : SelectButton(GetButtonOrange12(), New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
             Case LegendDrawing.PlotKind.Slot4 : SelectButton(ResetButton, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
@@ -166,8 +166,8 @@ Partial Public NotInheritable Class BoxPlotFrm
     Private Sub UpdatePlotVisibility()
         ' A means plot shows every page button. Any other plot type shows only the button for its
         ' own type.
-        GetButtonOrange52().Visible = _isMeansPlot
-        GetHeadingLine51().Visible = _isMeansPlot
+        ButtonOrange52.Visible = _isMeansPlot
+        HeadingLine51.Visible = _isMeansPlot
         GetButtonOrange01().Visible = _boxPlot.PlotType = LegendDrawing.PlotKind.Slot0 Or _isMeansPlot
         GetButtonOrange12().Visible = _boxPlot.PlotType = LegendDrawing.PlotKind.Slot2 Or _isMeansPlot
         ResetButton.Visible = _boxPlot.PlotType = LegendDrawing.PlotKind.Slot4 Or _isMeansPlot
@@ -253,7 +253,7 @@ Partial Public NotInheritable Class BoxPlotFrm
         _currentTabPage = TabControl.TabPages(3)
         ' The page is stored under a name key so it can be fetched and shown again. Adding the
         ' same key twice throws, so this runs only once.
-        _dataCollection.Add(_currentTabPage, GetTabPage12().Name)
+        _dataCollection.Add(_currentTabPage, TabPage12.Name)
         TabControl.Controls.Remove(_currentTabPage)
     End Sub
 End Class

@@ -205,10 +205,10 @@ Partial Public Class BoxPlotFrm
             Select Case .GraphicsInitType
                 Case StoragePanelLibrary.efplattGraphicsShape.Box2D, StoragePanelLibrary.efplattGraphicsShape.Bar
 
-                    Reporting.GlobalSettings.IsPrinting = GetCheckBoxControl2().Checked
+                    Reporting.GlobalSettings.IsPrinting = CheckBoxControl2.Checked
 
                 Case StoragePanelLibrary.efplattGraphicsShape.Bar3D
-                    Reporting.GlobalSettings.IsSaved = GetCheckBoxControl2().Checked
+                    Reporting.GlobalSettings.IsSaved = CheckBoxControl2.Checked
 
             End Select
         End With

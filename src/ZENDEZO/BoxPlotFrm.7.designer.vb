@@ -4,12 +4,10 @@ Namespace ZENDEZO
 Partial Class BoxPlotFrm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents _label13 As LabelNC
     Friend WithEvents _label15 As LabelNC
     Friend WithEvents _label1b As LabelNC
     Friend WithEvents _label9 As LabelNC
     Friend WithEvents _panel20 As PanelNC
-    Friend WithEvents _headingUnderline18 As HeadingUnderline
     Friend WithEvents _label17 As LabelNC
     Friend WithEvents _comboScaleY As ComboBoxNC
     Friend WithEvents _panel29 As PanelNC
@@ -20,16 +18,11 @@ Partial Class BoxPlotFrm
     Friend WithEvents _label19 As LabelNC
     Friend WithEvents _label20b As LabelNC
     Friend WithEvents _label21 As LabelNC
-    Friend WithEvents _label107 As LabelNC
     Friend WithEvents _listBoxLegendEntryOrder As ListBoxNC
     Friend WithEvents _btnDeleteLine As ButtonNC
     Friend WithEvents _btnDeleteSymbol As ButtonNC
     Friend WithEvents _btnDeleteComment As ButtonNC
-    Friend WithEvents _panelNC66 As PanelNC
     Friend WithEvents _listBoxDrawOrder As ListBoxNC
-    Friend WithEvents _label111 As LabelNC
-    Friend WithEvents _headingLine4 As HeadingLine
-    Friend WithEvents _label108 As LabelNC
     Friend WithEvents _comboYAxisMax As ComboBoxNC
     Friend WithEvents _comboYAxisMin As ComboBoxNC
     Friend WithEvents _comboXLineMax As ComboBoxNC
@@ -49,15 +42,10 @@ Partial Class BoxPlotFrm
     Friend WithEvents _label24b As LabelNC
     Friend WithEvents _label27 As LabelNC
     Friend WithEvents _label25 As LabelNC
-    Friend WithEvents _headingUnderline6 As HeadingUnderline
     Friend WithEvents _checkBackgroundFrame As CheckBoxNC
     Friend WithEvents _btnBackgroundFrame As SplitButton
-    Friend WithEvents _panelNC70 As PanelNC
-    Friend WithEvents _headingUnderline30 As HeadingUnderline
     Friend WithEvents _checkBackgroundFill As CheckBoxNC
-    Friend WithEvents _panelNC80 As PanelNC
     Friend WithEvents _label33 As LabelNC
     Friend WithEvents _checkInteriorFill As CheckBoxNC
-    Friend WithEvents _panelNC71 As PanelNC
 End Class
 End Namespace

@@ -2,34 +2,19 @@ Namespace ZENDEZO
 Partial Class BoxPlotFrm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents _panelNC151 As RenlevoControls.PanelNC
-    Friend WithEvents _headingUnderline16 As RenlevoControls.HeadingUnderline
-    Friend WithEvents _headingLine11 As RenlevoControls.HeadingLine
-    Friend WithEvents _headingUnderline3 As RenlevoControls.HeadingUnderline
     Friend WithEvents _radioOrientHort As RenlevoControls.RadioButtonNC
     Friend WithEvents _radioOrientVert As RenlevoControls.RadioButtonNC
     Friend WithEvents _label73 As RenlevoControls.LabelNC
     Friend WithEvents _label71 As RenlevoControls.LabelNC
     Friend WithEvents _panelConnectWithinGroups As RenlevoControls.PanelNC
-    Friend WithEvents _headingUnderline24 As RenlevoControls.HeadingUnderline
     Friend WithEvents _panelConnectBetweenGroups As RenlevoControls.PanelNC
-    Friend WithEvents _headingUnderline23 As RenlevoControls.HeadingUnderline
     Friend WithEvents _checkGridBetweenX As RenlevoControls.CheckBoxNC
     Friend WithEvents _btnGridBetweenX As RenlevoControls.SplitButton
-    Friend WithEvents _panelNC16 As RenlevoControls.PanelNC
-    Friend WithEvents _panelNC21 As RenlevoControls.PanelNC
-    Friend WithEvents _panelNC997 As RenlevoControls.PanelNC
-    Friend WithEvents _panelNC30 As RenlevoControls.PanelNC
     Friend WithEvents _comboTLabelShowSymbols As RenlevoControls.ComboBoxNC
-    Friend WithEvents _label225 As RenlevoControls.LabelNC
     Friend WithEvents _textBoxTSeparator As RenlevoControls.TextBoxNC
-    Friend WithEvents _label223 As RenlevoControls.LabelNC
     Friend WithEvents _comboLegendLabelOrder As RenlevoControls.ComboBoxNC
-    Friend WithEvents _label204 As RenlevoControls.LabelNC
     Friend WithEvents _checkShowByGroups As RenlevoControls.CheckBoxNC
     Friend WithEvents _listBoxTrendLines As System.Windows.Forms.CheckedListBox
-    Friend WithEvents _panelNC991 As RenlevoControls.PanelNC
-    Friend WithEvents _panelNC41 As RenlevoControls.PanelNC
     Friend WithEvents _btnTTitleLayout As RenlevoControls.ButtonNC
     Friend WithEvents _btnTTitleFont As RenlevoControls.ButtonNC
     Friend WithEvents _textBoxLegendTitleTrend As RenlevoControls.TextBoxNC
@@ -42,20 +27,13 @@ Partial Class BoxPlotFrm
     Friend WithEvents _btnTLabelShiftI As RenlevoControls.ButtonNC
     Friend WithEvents _btnTLabelFontI As RenlevoControls.ButtonNC
     Friend WithEvents _comboTrendLineLabel As RenlevoControls.ComboBoxNC
-    Friend WithEvents _label185 As RenlevoControls.LabelNC
     Friend WithEvents _checkTLabelCustomLength As RenlevoControls.CheckBoxNC
     Friend WithEvents _checkTLabelCustomWidth As RenlevoControls.CheckBoxNC
     Friend WithEvents _checkTLabelCustomLayout As RenlevoControls.CheckBoxNC
     Friend WithEvents _checkTLabelCustomFont As RenlevoControls.CheckBoxNC
-    Friend WithEvents _headingUnderline52 As RenlevoControls.HeadingUnderline
-    Friend WithEvents _panel9 As RenlevoControls.PanelNC
-    Friend WithEvents _panelNC156 As RenlevoControls.PanelNC
     Friend WithEvents _spinTLabelWidth As RenlevoControls.SpinBoxNC
-    Friend WithEvents _label187 As RenlevoControls.LabelNC
     Friend WithEvents _spinTLabelLength As RenlevoControls.SpinBoxNC
-    Friend WithEvents _label178 As RenlevoControls.LabelNC
     Friend WithEvents _label87 As RenlevoControls.LabelNC
     Friend WithEvents _comboTLabelWidthSource As RenlevoControls.ComboBoxNC
-    Friend WithEvents _headingUnderline56 As RenlevoControls.HeadingUnderline
 End Class
 End Namespace

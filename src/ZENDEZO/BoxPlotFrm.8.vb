@@ -12,43 +12,43 @@ Namespace ZENDEZO
 
                     ' The legend row comes from the selected item's position plus one. With no
                     ' selection, SelectedIndex is -1, so map entry 0 is read.
-                    Case GetComboBoxNC78().Name : _boxPlot.Legend.TLab(_itemIndexMap(GetCheckedListBox50().SelectedIndex + 1)).TxT.Text = GetComboBoxNC78().Text
+                    Case ComboBoxNC78.Name : _boxPlot.Legend.TLab(_itemIndexMap(GetCheckedListBox50().SelectedIndex + 1)).TxT.Text = ComboBoxNC78.Text
                     Case GetComboBox08().Name : _boxPlot.Axis(0).Label.Text = GetComboBox08().Text
                     Case GetComboBox26().Name : _boxPlot.Axis(1).Label.Text = GetComboBox26().Text
-                    Case GetComboBox09().Name : _boxPlot.Axis(2).Label.Text = GetComboBox09().Text
-                    Case GetComboBox222().Name : _boxPlot.Axis(3).Label.Text = GetComboBox222().Text
-                    Case GetComboBox07().Name : _boxPlot.Labs.Title1(2).Text = GetComboBox07().Text
-                    Case GetComboBox06().Name : _boxPlot.Labs.Title2(2).Text = GetComboBox06().Text
-                    Case GetComboBox05().Name : _boxPlot.Labs.Title1(3).Text = GetComboBox05().Text
-                    Case GetComboBox04().Name : _boxPlot.Labs.Title2(3).Text = GetComboBox04().Text
-                    Case GetComboBox43().Name : _boxPlot.Labs.Title1(0).Text = GetComboBox43().Text
-                    Case GetComboBox40().Name : _boxPlot.Labs.Title2(0).Text = GetComboBox40().Text
-                    Case GetComboBox35().Name : _boxPlot.Labs.Title1(1).Text = GetComboBox35().Text
-                    Case GetComboBox32().Name : _boxPlot.Labs.Title2(1).Text = GetComboBox32().Text
-                    Case GetComboBox03().Name : _boxPlot.Legend.Label.Text = GetComboBox03().Text
-                    Case GetComboBox42().Name : _boxPlot.Legend.Label2.Text = GetComboBox42().Text
+                    Case ComboBox09.Name : _boxPlot.Axis(2).Label.Text = ComboBox09.Text
+                    Case ComboBox222.Name : _boxPlot.Axis(3).Label.Text = ComboBox222.Text
+                    Case ComboBox07.Name : _boxPlot.Labs.Title1(2).Text = ComboBox07.Text
+                    Case ComboBox06.Name : _boxPlot.Labs.Title2(2).Text = ComboBox06.Text
+                    Case ComboBox05.Name : _boxPlot.Labs.Title1(3).Text = ComboBox05.Text
+                    Case ComboBox04.Name : _boxPlot.Labs.Title2(3).Text = ComboBox04.Text
+                    Case ComboBox43.Name : _boxPlot.Labs.Title1(0).Text = ComboBox43.Text
+                    Case ComboBox40.Name : _boxPlot.Labs.Title2(0).Text = ComboBox40.Text
+                    Case ComboBox35.Name : _boxPlot.Labs.Title1(1).Text = ComboBox35.Text
+                    Case ComboBox32.Name : _boxPlot.Labs.Title2(1).Text = ComboBox32.Text
+                    Case ComboBox03.Name : _boxPlot.Legend.Label.Text = ComboBox03.Text
+                    Case ComboBox42.Name : _boxPlot.Legend.Label2.Text = ComboBox42.Text
                     ' The axis 0 reference value is copied to axis 1, so both axes always hold the
                     ' same limits after this edit.
-                    Case GetComboBox4().Name : _boxPlot.Axis(0).Ref.MaxHold = GetComboBox4().Text : _boxPlot.Axis(1).Ref.MaxHold = _boxPlot.Axis(0).Ref.MaxHold
-                    Case GetComboBox5().Name : _boxPlot.Axis(0).Ref.MinHold = GetComboBox5().Text : _boxPlot.Axis(1).Ref.MinHold = _boxPlot.Axis(0).Ref.MinHold
-                    Case GetComboBox8().Name : _boxPlot.Axis(0).Ref.MaxLineStr = GetComboBox8().Text : _boxPlot.Axis(1).Ref.MaxLineStr = _boxPlot.Axis(0).Ref.MaxLineStr
-                    Case GetComboBox9().Name : _boxPlot.Axis(0).Ref.MinLineStr = GetComboBox9().Text : _boxPlot.Axis(1).Ref.MinLineStr = _boxPlot.Axis(0).Ref.MinLineStr
+                    Case ComboBox4.Name : _boxPlot.Axis(0).Ref.MaxHold = ComboBox4.Text : _boxPlot.Axis(1).Ref.MaxHold = _boxPlot.Axis(0).Ref.MaxHold
+                    Case ComboBox5.Name : _boxPlot.Axis(0).Ref.MinHold = ComboBox5.Text : _boxPlot.Axis(1).Ref.MinHold = _boxPlot.Axis(0).Ref.MinHold
+                    Case ComboBox8.Name : _boxPlot.Axis(0).Ref.MaxLineStr = ComboBox8.Text : _boxPlot.Axis(1).Ref.MaxLineStr = _boxPlot.Axis(0).Ref.MaxLineStr
+                    Case ComboBox9.Name : _boxPlot.Axis(0).Ref.MinLineStr = ComboBox9.Text : _boxPlot.Axis(1).Ref.MinLineStr = _boxPlot.Axis(0).Ref.MinLineStr
                     ' Here axis 3 is the source and axis 2 receives the copy.
-                    Case GetComboBox6().Name : _boxPlot.Axis(3).Ref.MaxLineStr = GetComboBox6().Text : _boxPlot.Axis(2).Ref.MaxLineStr = _boxPlot.Axis(3).Ref.MaxLineStr
-                    Case GetComboBox7().Name : _boxPlot.Axis(3).Ref.MinLineStr = GetComboBox7().Text : _boxPlot.Axis(2).Ref.MinLineStr = _boxPlot.Axis(3).Ref.MinLineStr
-                    Case GetComboBox13().Name : _boxPlot.Axis(3).CrossesAxis = GetComboBox13().Text
-                    Case GetComboBox122().Name : _boxPlot.Axis(2).CrossesAxis = GetComboBox122().Text
-                    Case GetComboBox10().Name : _boxPlot.Axis(0).CrossesAxis = GetComboBox10().Text
-                    Case GetComboBox11().Name : _boxPlot.Axis(1).CrossesAxis = GetComboBox11().Text
+                    Case ComboBox6.Name : _boxPlot.Axis(3).Ref.MaxLineStr = ComboBox6.Text : _boxPlot.Axis(2).Ref.MaxLineStr = _boxPlot.Axis(3).Ref.MaxLineStr
+                    Case ComboBox7.Name : _boxPlot.Axis(3).Ref.MinLineStr = ComboBox7.Text : _boxPlot.Axis(2).Ref.MinLineStr = _boxPlot.Axis(3).Ref.MinLineStr
+                    Case ComboBox13.Name : _boxPlot.Axis(3).CrossesAxis = ComboBox13.Text
+                    Case ComboBox122.Name : _boxPlot.Axis(2).CrossesAxis = ComboBox122.Text
+                    Case ComboBox10.Name : _boxPlot.Axis(0).CrossesAxis = ComboBox10.Text
+                    Case ComboBox11.Name : _boxPlot.Axis(1).CrossesAxis = ComboBox11.Text
                     ' Marks that the user set a Y data limit, then stores the parsed value.
-                    Case GetComboBoxControl1().Name : _dataLimitsChanged = 1 : _boxPlot.Ex.YMin = SpecialFunctions.ToDouble2(CType(GetComboBoxControl1(), ComboBox).Text)
-                    Case GetComboBoxControl2().Name : _dataLimitsChanged = 1 : _boxPlot.Ex.YMax = SpecialFunctions.ToDouble2(CType(GetComboBoxControl2(), ComboBox).Text)
+                    Case ComboBoxControl1.Name : _dataLimitsChanged = 1 : _boxPlot.Ex.YMin = SpecialFunctions.ToDouble2(CType(ComboBoxControl1, ComboBox).Text)
+                    Case ComboBoxControl2.Name : _dataLimitsChanged = 1 : _boxPlot.Ex.YMax = SpecialFunctions.ToDouble2(CType(ComboBoxControl2, ComboBox).Text)
                     ' Editing any of the four grid line texts rebuilds the extra lines from all
                     ' four grid lines, then rebuilds the legend.
-                    Case GetComboBox17().Name : _boxPlot.GridLine1(0).Txt = CType(GetComboBox17(), ComboBox).Text : PlotFormFactory.BuildExtraLines(_boxPlot.NumExtraLines, _boxPlot.ExtraLines, _boxPlot.ExtraLineAddEnds, _boxPlot.GridLine1(0), _boxPlot.GridLine2(0), _boxPlot.GridLine1(1), _boxPlot.GridLine2(1)) : RebuildLegend()
-                    Case GetComboBox14().Name : _boxPlot.GridLine2(0).Txt = CType(GetComboBox14(), ComboBox).Text : PlotFormFactory.BuildExtraLines(_boxPlot.NumExtraLines, _boxPlot.ExtraLines, _boxPlot.ExtraLineAddEnds, _boxPlot.GridLine1(0), _boxPlot.GridLine2(0), _boxPlot.GridLine1(1), _boxPlot.GridLine2(1)) : RebuildLegend()
-                    Case GetComboBox16().Name : _boxPlot.GridLine1(1).Txt = CType(GetComboBox16(), ComboBox).Text : PlotFormFactory.BuildExtraLines(_boxPlot.NumExtraLines, _boxPlot.ExtraLines, _boxPlot.ExtraLineAddEnds, _boxPlot.GridLine1(0), _boxPlot.GridLine2(0), _boxPlot.GridLine1(1), _boxPlot.GridLine2(1)) : RebuildLegend()
-                    Case GetComboBox15().Name : _boxPlot.GridLine2(1).Txt = CType(GetComboBox15(), ComboBox).Text : PlotFormFactory.BuildExtraLines(_boxPlot.NumExtraLines, _boxPlot.ExtraLines, _boxPlot.ExtraLineAddEnds, _boxPlot.GridLine1(0), _boxPlot.GridLine2(0), _boxPlot.GridLine1(1), _boxPlot.GridLine2(1)) : RebuildLegend()
+                    Case ComboBox17.Name : _boxPlot.GridLine1(0).Txt = CType(ComboBox17, ComboBox).Text : PlotFormFactory.BuildExtraLines(_boxPlot.NumExtraLines, _boxPlot.ExtraLines, _boxPlot.ExtraLineAddEnds, _boxPlot.GridLine1(0), _boxPlot.GridLine2(0), _boxPlot.GridLine1(1), _boxPlot.GridLine2(1)) : RebuildLegend()
+                    Case ComboBox14.Name : _boxPlot.GridLine2(0).Txt = CType(ComboBox14, ComboBox).Text : PlotFormFactory.BuildExtraLines(_boxPlot.NumExtraLines, _boxPlot.ExtraLines, _boxPlot.ExtraLineAddEnds, _boxPlot.GridLine1(0), _boxPlot.GridLine2(0), _boxPlot.GridLine1(1), _boxPlot.GridLine2(1)) : RebuildLegend()
+                    Case ComboBox16.Name : _boxPlot.GridLine1(1).Txt = CType(ComboBox16, ComboBox).Text : PlotFormFactory.BuildExtraLines(_boxPlot.NumExtraLines, _boxPlot.ExtraLines, _boxPlot.ExtraLineAddEnds, _boxPlot.GridLine1(0), _boxPlot.GridLine2(0), _boxPlot.GridLine1(1), _boxPlot.GridLine2(1)) : RebuildLegend()
+                    Case ComboBox15.Name : _boxPlot.GridLine2(1).Txt = CType(ComboBox15, ComboBox).Text : PlotFormFactory.BuildExtraLines(_boxPlot.NumExtraLines, _boxPlot.ExtraLines, _boxPlot.ExtraLineAddEnds, _boxPlot.GridLine1(0), _boxPlot.GridLine2(0), _boxPlot.GridLine1(1), _boxPlot.GridLine2(1)) : RebuildLegend()
                     Case GetComboBoxControl49().Name : _boxPlot.ErrBar.Multiplier = GetComboBoxControl49().Text
                     Case GetComboBoxControl4().Name : _boxPlot.ErrBar.CILevel = GetComboBoxControl4().Text
                     Case GetComboBoxControl7().Name : _boxPlot.ErrBar.PercentileLow = GetComboBoxControl7().Text
@@ -66,7 +66,7 @@ Namespace ZENDEZO
         Private Sub OnBinUnitChanged(sender As Object, e As EventArgs)
             If _isReady = True Then
                 Select Case (CType(sender, ComboBox).Name)
-                    Case GetComboBox3().Name : _boxPlot.HP.BinUnitIn = PlotRenderer3.ParseAbsoluteDouble(CType(GetComboBox3(), ComboBox).Text)
+                    Case ComboBox3.Name : _boxPlot.HP.BinUnitIn = PlotRenderer3.ParseAbsoluteDouble(CType(ComboBox3, ComboBox).Text)
                 End Select
                 RunBackgroundUpdate()      '   must do after any change in data page or another page
             End If
@@ -91,8 +91,8 @@ Namespace ZENDEZO
 
                         ' GroupOrder turns the list position into a group index. Show is stored as
                         ' 0 or 1.
-                        If e.NewValue = CheckState.Unchecked Then .GLab(.GroupOrder(e.Index + 1)).Show = 0 : GetPanelSlot43().Enabled = False _
-            Else .GLab(.GroupOrder(e.Index + 1)).Show = 1 : GetPanelSlot43().Enabled = True
+                        If e.NewValue = CheckState.Unchecked Then .GLab(.GroupOrder(e.Index + 1)).Show = 0 : PanelSlot43.Enabled = False _
+            Else .GLab(.GroupOrder(e.Index + 1)).Show = 1 : PanelSlot43.Enabled = True
                     End With
                     RunBackgroundUpdate()
                 Case GetCheckedListBoxControl58().Name
@@ -142,8 +142,8 @@ Namespace ZENDEZO
                     ' Lines are indexed directly by position plus one, with no map and no bounds
                     ' check against NumLines.
                     With _boxPlot.Line(e.Index + 1)
-                        If e.NewValue = CheckState.Unchecked Then .Active = 0 : get_PanelSix().Enabled = False _
-    Else .Active = 1 : get_PanelSix().Enabled = True
+                        If e.NewValue = CheckState.Unchecked Then .Active = 0 : PanelSix.Enabled = False _
+    Else .Active = 1 : PanelSix.Enabled = True
                     End With
                     ' The legend labels are reloaded before the redraw, so the redraw uses them
                     ' after Active has changed.
@@ -162,8 +162,8 @@ Namespace ZENDEZO
 
                 Case GetCheckedList4().Name
                     With _boxPlot.Labs.Comments(e.Index + 1)
-                        If e.NewValue = CheckState.Unchecked Then .Active = 0 : GetPanelSlot9().Enabled = False _
-    Else .Active = 1 : GetPanelSlot9().Enabled = True
+                        If e.NewValue = CheckState.Unchecked Then .Active = 0 : PanelSlot9.Enabled = False _
+    Else .Active = 1 : PanelSlot9.Enabled = True
                     End With
 
                     RunBackgroundUpdate()

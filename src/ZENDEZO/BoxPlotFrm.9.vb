@@ -18,30 +18,30 @@ Partial Public NotInheritable Class BoxPlotFrm
         ' Matching is by control Name. The first Case with that name wins, so these boxes need
         ' distinct names.
         Select Case CType(sender, TextBox).Name
-            Case get_TextBoxFour().Name
+            Case TextBoxFour.Name
                 ' List SelectedIndex is zero-based and the plot collections are indexed from 1.
                 ' With no selection (-1) this becomes 0.
-                _boxPlot.Line(GetCheckedList2().SelectedIndex + 1).X1 = CStr(get_TextBoxFour().Text)
-            Case get_TextBoxTwo().Name
-                _boxPlot.Line(GetCheckedList2().SelectedIndex + 1).X2 = CStr(get_TextBoxTwo().Text)
-            Case get_TextBoxThree().Name
-                _boxPlot.Line(GetCheckedList2().SelectedIndex + 1).Y1 = CStr(get_TextBoxThree().Text)
-            Case get_TextBoxOne().Name
-                _boxPlot.Line(GetCheckedList2().SelectedIndex + 1).Y2 = CStr(get_TextBoxOne().Text)
+                _boxPlot.Line(GetCheckedList2().SelectedIndex + 1).X1 = CStr(TextBoxFour.Text)
+            Case TextBoxTwo.Name
+                _boxPlot.Line(GetCheckedList2().SelectedIndex + 1).X2 = CStr(TextBoxTwo.Text)
+            Case TextBoxThree.Name
+                _boxPlot.Line(GetCheckedList2().SelectedIndex + 1).Y1 = CStr(TextBoxThree.Text)
+            Case TextBoxOne.Name
+                _boxPlot.Line(GetCheckedList2().SelectedIndex + 1).Y2 = CStr(TextBoxOne.Text)
 
             Case GetTextBoxSlot11().Name
                 _boxPlot.Labs.Comments(GetCheckedList4().SelectedIndex + 1).Text = CStr(GetTextBoxSlot11().Text)
                 ' Updating the list item too makes the list show the new comment text.
                 GetCheckedList4().Items(GetCheckedList4().SelectedIndex) = GetTextBoxSlot11().Text
 
-            Case GetTextBoxSlot13().Name
+            Case TextBoxSlot13.Name
                 ' LayType picks which LocationV/LocationH slot gets the text. Slots for other
                 ' layouts keep their values.
                 Dim LayOut As Integer = _boxPlot.Labs.Comments(GetCheckedList4().SelectedIndex + 1).LayType
-                _boxPlot.Labs.Comments(GetCheckedList4().SelectedIndex + 1).LocationV(LayOut) = GetTextBoxSlot13().Text
-            Case GetTextBoxSlot12().Name
+                _boxPlot.Labs.Comments(GetCheckedList4().SelectedIndex + 1).LocationV(LayOut) = TextBoxSlot13.Text
+            Case TextBoxSlot12.Name
                 Dim LayOut As Integer = _boxPlot.Labs.Comments(GetCheckedList4().SelectedIndex + 1).LayType
-                _boxPlot.Labs.Comments(GetCheckedList4().SelectedIndex + 1).LocationH(LayOut) = GetTextBoxSlot12().Text
+                _boxPlot.Labs.Comments(GetCheckedList4().SelectedIndex + 1).LocationH(LayOut) = TextBoxSlot12.Text
 
             Case GetTextBoxSlot25().Name
                 Dim N As Integer = GetCheckedList3().SelectedIndex + 1
@@ -54,39 +54,39 @@ Partial Public NotInheritable Class BoxPlotFrm
                 ' GroupOrder turns the list position into the GLab index.
                 Dim I As Integer = _boxPlot.Legend.GroupOrder(GetCheckedListBox09().SelectedIndex + 1)
                 _boxPlot.Legend.GLab(I).TxT.Text = GetTextBoxSlot47().Text
-            Case GetTextBoxNC40().Name
+            Case TextBoxNC40.Name
                 ' The list position goes through _itemIndexMap, so list order need not match TLab
                 ' order.
-                _boxPlot.Legend.TLab(_itemIndexMap(GetCheckedListBox50().SelectedIndex + 1)).CombiningText = GetTextBoxNC40().Text
-            Case GetTextBoxControl48().Name
-                _boxPlot.LegendBP.Lab(_boxLabIndexes(GetCheckedListBoxControl58().SelectedIndex + 1)).CombiningText = GetTextBoxControl48().Text
-            Case GetTextBox23().Name
-                _boxPlot.Legend.VLab(_vLabIndexMap(GetCheckedList1().SelectedIndex + 1)).TxT.Text = GetTextBox23().Text
+                _boxPlot.Legend.TLab(_itemIndexMap(GetCheckedListBox50().SelectedIndex + 1)).CombiningText = TextBoxNC40.Text
+            Case TextBoxControl48.Name
+                _boxPlot.LegendBP.Lab(_boxLabIndexes(GetCheckedListBoxControl58().SelectedIndex + 1)).CombiningText = TextBoxControl48.Text
+            Case TextBox23.Name
+                _boxPlot.Legend.VLab(_vLabIndexMap(GetCheckedList1().SelectedIndex + 1)).TxT.Text = TextBox23.Text
             Case GetTextBox45().Name
                 _boxPlot.Legend.SLab(_sLabIndexMap(GetCheckedListBox49().SelectedIndex + 1)).TxT.Text = GetTextBox45().Text
 
-            Case GetTextBoxSlot51().Name
+            Case TextBoxSlot51.Name
                 Dim I As Integer = _boxPlot.Legend.GroupOrder(GetCheckedListBox09().SelectedIndex + 1)
-                _boxPlot.Legend.GLab(I).Title.Text = GetTextBoxSlot51().Text
+                _boxPlot.Legend.GLab(I).Title.Text = TextBoxSlot51.Text
             Case GetTextBox1().Name
                 _boxPlot.LegendBP.Lab(_boxLabIndexes(GetCheckedListBoxControl58().SelectedIndex + 1)).TxT.Text = GetTextBox1().Text
 
 
-            Case GetTextBoxControl68().Name
-                _boxPlot.LegendBP.Lab(_boxLabIndexes(GetCheckedListBoxControl58().SelectedIndex + 1)).Title.Text = GetTextBoxControl68().Text
-            Case GetTextBoxNC60().Name
-                _boxPlot.Legend.TLab(_itemIndexMap(GetCheckedListBox50().SelectedIndex + 1)).Title.Text = GetTextBoxNC60().Text
-            Case GetTextBox19().Name
-                _boxPlot.Legend.VLab(_vLabIndexMap(GetCheckedList1().SelectedIndex + 1)).Title.Text = GetTextBox19().Text
+            Case TextBoxControl68.Name
+                _boxPlot.LegendBP.Lab(_boxLabIndexes(GetCheckedListBoxControl58().SelectedIndex + 1)).Title.Text = TextBoxControl68.Text
+            Case TextBoxNC60.Name
+                _boxPlot.Legend.TLab(_itemIndexMap(GetCheckedListBox50().SelectedIndex + 1)).Title.Text = TextBoxNC60.Text
+            Case TextBox19.Name
+                _boxPlot.Legend.VLab(_vLabIndexMap(GetCheckedList1().SelectedIndex + 1)).Title.Text = TextBox19.Text
             Case GetTextBox37().Name
                 _boxPlot.Legend.SLab(_sLabIndexMap(GetCheckedListBox49().SelectedIndex + 1)).Title.Text = GetTextBox37().Text
 
-            Case GetTextBox3().Name
-                _boxPlot.HP.BinNumMinStr = GetTextBox3().Text
-            Case GetTextBox7().Name
-                _boxPlot.HP.BinIntMinStr = GetTextBox7().Text
-            Case GetTextBox5().Name
-                _boxPlot.HP.BinNumMaxStr = GetTextBox5().Text
+            Case TextBox3.Name
+                _boxPlot.HP.BinNumMinStr = TextBox3.Text
+            Case TextBox7.Name
+                _boxPlot.HP.BinIntMinStr = TextBox7.Text
+            Case TextBox5.Name
+                _boxPlot.HP.BinNumMaxStr = TextBox5.Text
 
             Case Else
                 ' Any other text box reloads the selected group instead of storing text.

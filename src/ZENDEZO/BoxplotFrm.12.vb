@@ -21,16 +21,16 @@ Partial Public NotInheritable Class BoxPlotFrm
          Dim Temp As Object
 
          Select Case CType(sender, ComboBox).Name
-            Case Me.GetComboBoxSlot2().Name
-               _boxPlot.Density.SmoothMethod = Me.GetComboBoxSlot2().SelectedIndex
-            Case Me.GetComboBoxControl35().Name
-               _boxPlot.Density.Shape = Me.GetComboBoxControl35().SelectedIndex
-            Case Me.GetComboBox52().Name
-               _boxPlot.HP.Shape = Me.GetComboBox52().SelectedIndex
-            Case Me.GetComboBoxSlot48().Name
-               _boxPlot.Legend.VLabColorSource = Me.GetComboBoxSlot48().SelectedIndex
-            Case Me.GetComboBoxSlot26().Name
-               _boxPlot.Legend.VLabWidthSource = Me.GetComboBoxSlot26().SelectedIndex
+            Case ComboBoxSlot2.Name
+               _boxPlot.Density.SmoothMethod = ComboBoxSlot2.SelectedIndex
+            Case ComboBoxControl35.Name
+               _boxPlot.Density.Shape = ComboBoxControl35.SelectedIndex
+            Case ComboBox52.Name
+               _boxPlot.HP.Shape = ComboBox52.SelectedIndex
+            Case ComboBoxSlot48.Name
+               _boxPlot.Legend.VLabColorSource = ComboBoxSlot48.SelectedIndex
+            Case ComboBoxSlot26.Name
+               _boxPlot.Legend.VLabWidthSource = ComboBoxSlot26.SelectedIndex
                ' The panel stays disabled while the width source is 0 and is enabled for any other
                ' source.
                If _boxPlot.Legend.VLabWidthSource = 0 Then
@@ -38,29 +38,29 @@ Partial Public NotInheritable Class BoxPlotFrm
                Else
                   Me.GetPanelSlot14().Enabled = True
                End If
-            Case Me.GetComboBoxSlot54().Name
-               _boxPlot.Legend.SLabColorSource = Me.GetComboBoxSlot54().SelectedIndex
-            Case Me.get_GroupComboBox2().Name
-               _boxPlot.Legend.ActiveOnlyIfMultiGroups = Me.get_GroupComboBox2().SelectedIndex
-            Case Me.GetComboBoxControl46().Name
+            Case ComboBoxSlot54.Name
+               _boxPlot.Legend.SLabColorSource = ComboBoxSlot54.SelectedIndex
+            Case GroupComboBox2.Name
+               _boxPlot.Legend.ActiveOnlyIfMultiGroups = GroupComboBox2.SelectedIndex
+            Case ComboBoxControl46.Name
                ' If no list item is selected, SelectedIndex is -1, so element 0 is read.
                ip = Me._boxLabIndexes(Me.GetCheckedListBoxControl58().SelectedIndex + 1)
-               _boxPlot.LegendBP.Lab(ip).ShowSymbols = Me.GetComboBoxControl46().SelectedIndex
-            Case Me.GetComboBoxControl52().Name
+               _boxPlot.LegendBP.Lab(ip).ShowSymbols = ComboBoxControl46.SelectedIndex
+            Case ComboBoxControl52.Name
                ip2 = Me._boxLabIndexes(Me.GetCheckedListBoxControl58().SelectedIndex + 1)
-               _boxPlot.LegendBP.Lab(ip2).LabelOrder = Me.GetComboBoxControl52().SelectedIndex
-            Case Me.GetComboBox34().Name
-               _boxPlot.Legend.EntryDirection = Me.GetComboBox34().SelectedIndex
-            Case Me.GetComboBox22().Name
-               _boxPlot.Legend.NumColumns = Me.GetComboBox22().SelectedIndex
-            Case Me.GetComboBoxSlot1().Name
-               _boxPlot.Legend.TLabColorSource = Me.GetComboBoxSlot1().SelectedIndex
-            Case Me.GetComboBoxControl96().Name
-               _boxPlot.LegendBP.LabColorSource = Me.GetComboBoxControl96().SelectedIndex
-            Case Me.GetComboBoxControl106().Name
-               _boxPlot.LegendBP.DisplayAs = Me.GetComboBoxControl106().SelectedIndex
-            Case Me.GetComboBoxNC106().Name
-               _boxPlot.Legend.TLabWidthSource = Me.GetComboBoxNC106().SelectedIndex
+               _boxPlot.LegendBP.Lab(ip2).LabelOrder = ComboBoxControl52.SelectedIndex
+            Case ComboBox34.Name
+               _boxPlot.Legend.EntryDirection = ComboBox34.SelectedIndex
+            Case ComboBox22.Name
+               _boxPlot.Legend.NumColumns = ComboBox22.SelectedIndex
+            Case ComboBoxSlot1.Name
+               _boxPlot.Legend.TLabColorSource = ComboBoxSlot1.SelectedIndex
+            Case ComboBoxControl96.Name
+               _boxPlot.LegendBP.LabColorSource = ComboBoxControl96.SelectedIndex
+            Case ComboBoxControl106.Name
+               _boxPlot.LegendBP.DisplayAs = ComboBoxControl106.SelectedIndex
+            Case ComboBoxNC106.Name
+               _boxPlot.Legend.TLabWidthSource = ComboBoxNC106.SelectedIndex
                If _boxPlot.Legend.TLabWidthSource = 0 Then
                   Me.GetPanelNC94().Enabled = False
                Else
@@ -122,54 +122,54 @@ Partial Public NotInheritable Class BoxPlotFrm
                   Case Else
                      _boxPlot.Legend.GLabSymDisplayType = Me.GetComboBoxSlot96().SelectedIndex
                End Select
-            Case Me.GetComboBoxSlot108().Name
-               _boxPlot.Legend.SLabUseActualSymSize = Me.GetComboBoxSlot108().SelectedIndex
-            Case Me.GetComboBoxSlot104().Name
-               _boxPlot.Legend.SLabDisplayAsSquares = Me.GetComboBoxSlot104().SelectedIndex
-            Case Me.GetComboBoxSlot88().Name
-               _boxPlot.Legend.VertSpacingType = Me.GetComboBoxSlot88().SelectedIndex
-            Case Me.GetComboBox2().Name
+            Case ComboBoxSlot108.Name
+               _boxPlot.Legend.SLabUseActualSymSize = ComboBoxSlot108.SelectedIndex
+            Case ComboBoxSlot104.Name
+               _boxPlot.Legend.SLabDisplayAsSquares = ComboBoxSlot104.SelectedIndex
+            Case ComboBoxSlot88.Name
+               _boxPlot.Legend.VertSpacingType = ComboBoxSlot88.SelectedIndex
+            Case ComboBox2.Name
                ' One log base is kept for both axes, and axis 1 always copies axis 0.
-               _boxPlot.Axis(0).LogBaseId = Me.GetComboBox2().SelectedIndex
+               _boxPlot.Axis(0).LogBaseId = ComboBox2.SelectedIndex
                _boxPlot.Axis(1).LogBaseId = _boxPlot.Axis(0).LogBaseId
-            Case Me.GetComboBox33().Name
+            Case ComboBox33.Name
                ' The log format is shared the same way, with axis 1 copying axis 0.
-               _boxPlot.Axis(0).LogFormat = Me.GetComboBox33().SelectedIndex
+               _boxPlot.Axis(0).LogFormat = ComboBox33.SelectedIndex
                _boxPlot.Axis(1).LogFormat = _boxPlot.Axis(0).LogFormat
             Case Me.GetComboBox12().Name
                OnAxisScaleChanged(1)
-            Case Me.GetComboBoxControl31().Name
-               _boxPlot.PTile.Seg(1).Shape = Me.GetComboBoxControl31().SelectedIndex
-            Case Me.GetComboBoxControl20().Name
-               _boxPlot.PTile.Seg(2).Shape = Me.GetComboBoxControl20().SelectedIndex
-            Case Me.GetComboBoxControl13().Name
-               _boxPlot.PTile.Seg(3).Shape = Me.GetComboBoxControl13().SelectedIndex
-            Case Me.GetComboBoxControl06().Name
-               _boxPlot.PTile.Seg(4).Shape = Me.GetComboBoxControl06().SelectedIndex
-            Case Me.get_ComboBox8().Name
-               _boxPlot.PTile.Seg(5).Shape = Me.get_ComboBox8().SelectedIndex
-            Case Me.get_ComboBox7().Name
-               _boxPlot.PTile.Seg(6).Shape = Me.get_ComboBox7().SelectedIndex
-            Case Me.get_ComboBox6().Name
-               _boxPlot.PTile.Seg(7).Shape = Me.get_ComboBox6().SelectedIndex
-            Case Me.get_ComboBox5().Name
-               _boxPlot.PTile.Seg(8).Shape = Me.get_ComboBox5().SelectedIndex
-            Case Me.get_ComboBox4().Name
-               _boxPlot.PTile.Seg(9).Shape = Me.get_ComboBox4().SelectedIndex
-            Case Me.get_ComboBox3().Name
-               _boxPlot.PTile.Seg(10).Shape = Me.get_ComboBox3().SelectedIndex
-            Case Me.get_ComboBox2().Name
-               _boxPlot.PTile.Seg(11).Shape = Me.get_ComboBox2().SelectedIndex
-            Case Me.get_ComboBox1().Name
-               _boxPlot.PTile.Seg(12).Shape = Me.get_ComboBox1().SelectedIndex
-            Case Me.GetComboBoxSlot5().Name
-               _boxPlot.PTile.Seg(13).Shape = Me.GetComboBoxSlot5().SelectedIndex
-            Case Me.GetComboBoxSlot4().Name
-               _boxPlot.PTile.Seg(14).Shape = Me.GetComboBoxSlot4().SelectedIndex
-            Case Me.GetComboBoxSlot3().Name
-               _boxPlot.PTile.Seg(15).Shape = Me.GetComboBoxSlot3().SelectedIndex
-            Case Me.GetComboBoxControl5().Name
-               _boxPlot.ErrBar.CenterType = Me.GetComboBoxControl5().SelectedIndex
+            Case ComboBoxControl31.Name
+               _boxPlot.PTile.Seg(1).Shape = ComboBoxControl31.SelectedIndex
+            Case ComboBoxControl20.Name
+               _boxPlot.PTile.Seg(2).Shape = ComboBoxControl20.SelectedIndex
+            Case ComboBoxControl13.Name
+               _boxPlot.PTile.Seg(3).Shape = ComboBoxControl13.SelectedIndex
+            Case ComboBoxControl06.Name
+               _boxPlot.PTile.Seg(4).Shape = ComboBoxControl06.SelectedIndex
+            Case ComboBox8.Name
+               _boxPlot.PTile.Seg(5).Shape = ComboBox8.SelectedIndex
+            Case ComboBox7.Name
+               _boxPlot.PTile.Seg(6).Shape = ComboBox7.SelectedIndex
+            Case ComboBox6.Name
+               _boxPlot.PTile.Seg(7).Shape = ComboBox6.SelectedIndex
+            Case ComboBox5.Name
+               _boxPlot.PTile.Seg(8).Shape = ComboBox5.SelectedIndex
+            Case ComboBox4.Name
+               _boxPlot.PTile.Seg(9).Shape = ComboBox4.SelectedIndex
+            Case ComboBox3.Name
+               _boxPlot.PTile.Seg(10).Shape = ComboBox3.SelectedIndex
+            Case ComboBox2.Name
+               _boxPlot.PTile.Seg(11).Shape = ComboBox2.SelectedIndex
+            Case ComboBox1.Name
+               _boxPlot.PTile.Seg(12).Shape = ComboBox1.SelectedIndex
+            Case ComboBoxSlot5.Name
+               _boxPlot.PTile.Seg(13).Shape = ComboBoxSlot5.SelectedIndex
+            Case ComboBoxSlot4.Name
+               _boxPlot.PTile.Seg(14).Shape = ComboBoxSlot4.SelectedIndex
+            Case ComboBoxSlot3.Name
+               _boxPlot.PTile.Seg(15).Shape = ComboBoxSlot3.SelectedIndex
+            Case ComboBoxControl5.Name
+               _boxPlot.ErrBar.CenterType = ComboBoxControl5.SelectedIndex
                If Me._errBarPhase = 0 Then
                   AlignControls()
                End If
@@ -203,10 +203,10 @@ Partial Public NotInheritable Class BoxPlotFrm
                If Me._errBarPhase = 0 Then
                   AlignControls()
                End If
-            Case Me.GetComboBox1().Name
-               _boxPlot.HP.BinUnitType = Me.GetComboBox1().SelectedIndex
-            Case Me.GetComboBoxControl3().Name
-               _boxPlot.DataLabelPosition = Me.GetComboBoxControl3().SelectedIndex
+            Case ComboBox1.Name
+               _boxPlot.HP.BinUnitType = ComboBox1.SelectedIndex
+            Case ComboBoxControl3.Name
+               _boxPlot.DataLabelPosition = ComboBoxControl3.SelectedIndex
          End Select
 
          ' Every handled change, including those from a combo not listed above, redraws the plot.

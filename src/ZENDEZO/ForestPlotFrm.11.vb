@@ -27,42 +27,42 @@ Partial Class ForestPlotFrm
             ' Name would both reach the first case.
             Select Case True
 
-                Case (ButtonName = GetButtonControl04().Name)
+                Case (ButtonName = ButtonControl04.Name)
                     ' Codes 1xx are text lines, 1 to 42 are fonts, 2xx are ticks, formats and
                     ' scaling, 3xx are comments and 5xx are line, fill and symbol styles. The add,
                     ' remove and reorder cases leave the last code in place.
                     _activeItemCode = 101
                     AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47473), PlotStructure.Labs.Title1(2), FormKind)
 
-                Case (ButtonName = GetButtonControl06().Name)
+                Case (ButtonName = ButtonControl06.Name)
                     _activeItemCode = 102
                     AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47510), PlotStructure.Labs.Title2(2), FormKind)
 
-                Case (ButtonName = GetButtonControl05().Name)
+                Case (ButtonName = ButtonControl05.Name)
                     _activeItemCode = 103
                     AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47547), PlotStructure.Labs.Title1(3), FormKind)
 
-                Case (ButtonName = GetButtonControl03().Name)
+                Case (ButtonName = ButtonControl03.Name)
                     _activeItemCode = 104
                     AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47590), PlotStructure.Labs.Title2(3), FormKind)
 
-                Case (ButtonName = GetButton112().Name)
+                Case (ButtonName = Button112.Name)
                     _activeItemCode = 105
                     AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47633), PlotStructure.Labs.Title1(0), FormKind)
 
-                Case (ButtonName = GetButton09().Name)
+                Case (ButtonName = Button09.Name)
                     _activeItemCode = 106
                     AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47672), PlotStructure.Labs.Title2(0), FormKind)
 
-                Case (ButtonName = GetButton073().Name)
+                Case (ButtonName = Button073.Name)
                     _activeItemCode = 107
                     AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47711), PlotStructure.Labs.Title1(1), FormKind)
 
-                Case (ButtonName = GetButton05().Name)
+                Case (ButtonName = Button05.Name)
                     _activeItemCode = 108
                     AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47752), PlotStructure.Labs.Title2(1), FormKind)
 
-                Case (ButtonName = GetButtonControl02().Name)
+                Case (ButtonName = ButtonControl02.Name)
                     _activeItemCode = 109
                     ' The second argument swaps between 12 and 10 with orientation. Axes 0 and 1
                     ' get 12 when Orientation is 0, and axes 2 and 3 get 10, so each pair always
@@ -74,7 +74,7 @@ Partial Class ForestPlotFrm
                     End If
                     AxisHelper.EditTextLine(0, x, StringTable.ReadString(86689), PlotStructure.Axis(0).Label, FormKind)
 
-                Case (ButtonName = GetButtonControl12().Name)
+                Case (ButtonName = ButtonControl12.Name)
                     _activeItemCode = 110
                     If PlotStructure.PD.Orientation = 0 Then
                         x = 12
@@ -83,7 +83,7 @@ Partial Class ForestPlotFrm
                     End If
                     AxisHelper.EditTextLine(1, x, StringTable.ReadString(86768), PlotStructure.Axis(1).Label, FormKind)
 
-                Case (ButtonName = GetButtonControl01().Name)
+                Case (ButtonName = ButtonControl01.Name)
                     _activeItemCode = 111
                     If PlotStructure.PD.Orientation = 0 Then
                         x = 10
@@ -92,7 +92,7 @@ Partial Class ForestPlotFrm
                     End If
                     AxisHelper.EditTextLine(2, x, StringTable.ReadString(86847), PlotStructure.Axis(2).Label, FormKind)
 
-                Case (ButtonName = GetButtonControl10().Name)
+                Case (ButtonName = ButtonControl10.Name)
                     _activeItemCode = 112
                     If PlotStructure.PD.Orientation = 0 Then
                         x = 10
@@ -101,19 +101,19 @@ Partial Class ForestPlotFrm
                     End If
                     AxisHelper.EditTextLine(3, x, StringTable.ReadString(86922), PlotStructure.Axis(3).Label, FormKind)
 
-                Case (ButtonName = GetButtonControl07().Name)
+                Case (ButtonName = ButtonControl07.Name)
                     _activeItemCode = 113
                     ' The reference labels of axes 0 and 1 always use 13. Those of axes 2 and 3
                     ' switch to 3 when Orientation is not 0.
                     x = 13
                     AxisHelper.EditTextLine(0, x, StringTable.ReadString(86997), PlotStructure.Axis(0).Ref.Label, FormKind)
 
-                Case (ButtonName = GetButtonControl14().Name)
+                Case (ButtonName = ButtonControl14.Name)
                     _activeItemCode = 114
                     x = 13
                     AxisHelper.EditTextLine(1, x, StringTable.ReadString(87096), PlotStructure.Axis(1).Ref.Label, FormKind)
 
-                Case (ButtonName = GetButtonControl16().Name)
+                Case (ButtonName = ButtonControl16.Name)
                     If PlotStructure.PD.Orientation = 0 Then
                         x = 13
                     Else
@@ -122,7 +122,7 @@ Partial Class ForestPlotFrm
                     _activeItemCode = 115
                     AxisHelper.EditTextLine(2, x, StringTable.ReadString(87195), PlotStructure.Axis(2).Ref.Label, FormKind)
 
-                Case (ButtonName = GetButtonControl08().Name)
+                Case (ButtonName = ButtonControl08.Name)
                     _activeItemCode = 116
                     If PlotStructure.PD.Orientation = 0 Then
                         x = 13
@@ -131,89 +131,89 @@ Partial Class ForestPlotFrm
                     End If
                     AxisHelper.EditTextLine(3, x, StringTable.ReadString(87288), PlotStructure.Axis(3).Ref.Label, FormKind)
 
-                Case (ButtonName = GetButtonControl09().Name)
+                Case (ButtonName = ButtonControl09.Name)
                     _activeItemCode = 117
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48201), PlotStructure.Legend.Label, FormKind)
 
-                Case (ButtonName = GetButton54().Name)
+                Case (ButtonName = Button54.Name)
                     _activeItemCode = 118
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48244), PlotStructure.Legend.Label2, FormKind)
 
-                Case (ButtonName = GetButton4().Name)
+                Case (ButtonName = Button4.Name)
                     _activeItemCode = 1
                     ' The font editor receives the button and may change it. The setter stores it
                     ' back so the change stays on the form.
-                    button = GetButton4()
+                    button = Button4
                     AxisHelper.EditLabelFont(button, PlotStructure.Labs.Title1(2), StringTable.ReadString(48287), FormKind)
-                    SetButton4(CType(button, RenlevoControls.ButtonNC))
+                    Button4 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetButton6().Name)
+                Case (ButtonName = Button6.Name)
                     _activeItemCode = 2
-                    button = GetButton6()
+                    button = Button6
                     AxisHelper.EditLabelFont(button, PlotStructure.Labs.Title2(2), StringTable.ReadString(48354), FormKind)
-                    SetButton6(CType(button, RenlevoControls.ButtonNC))
+                    Button6 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetButton7().Name)
+                Case (ButtonName = Button7.Name)
                     _activeItemCode = 3
-                    button = GetButton7()
+                    button = Button7
                     AxisHelper.EditLabelFont(button, PlotStructure.Labs.Title1(3), StringTable.ReadString(48421), FormKind)
-                    SetButton7(CType(button, RenlevoControls.ButtonNC))
+                    Button7 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetButton5().Name)
+                Case (ButtonName = Button5.Name)
                     _activeItemCode = 4
-                    button = GetButton5()
+                    button = Button5
                     AxisHelper.EditLabelFont(button, PlotStructure.Labs.Title2(3), StringTable.ReadString(48494), FormKind)
-                    SetButton5(CType(button, RenlevoControls.ButtonNC))
+                    Button5 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetButton122().Name)
+                Case (ButtonName = Button122.Name)
                     _activeItemCode = 5
-                    button = GetButton122()
+                    button = Button122
                     AxisHelper.EditLabelFont(button, PlotStructure.Labs.Title1(0), StringTable.ReadString(48567), FormKind)
-                    SetButton122(CType(button, RenlevoControls.ButtonNC))
+                    Button122 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetButton102().Name)
+                Case (ButtonName = Button102.Name)
                     _activeItemCode = 6
-                    button = GetButton102()
+                    button = Button102
                     AxisHelper.EditLabelFont(button, PlotStructure.Labs.Title2(0), StringTable.ReadString(48636), FormKind)
-                    SetButton102(CType(button, RenlevoControls.ButtonNC))
+                    Button102 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetButton08().Name)
+                Case (ButtonName = Button08.Name)
                     _activeItemCode = 7
-                    button = GetButton08()
+                    button = Button08
                     AxisHelper.EditLabelFont(button, PlotStructure.Labs.Title1(1), StringTable.ReadString(48705), FormKind)
-                    SetButton08(CType(button, RenlevoControls.ButtonNC))
+                    Button08 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetButton06().Name)
+                Case (ButtonName = Button06.Name)
                     _activeItemCode = 8
-                    button = GetButton06()
+                    button = Button06
                     AxisHelper.EditLabelFont(button, PlotStructure.Labs.Title2(1), StringTable.ReadString(48776), FormKind)
-                    SetButton062(CType(button, RenlevoControls.ButtonNC))
+                    Button06 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetButton32().Name)
+                Case (ButtonName = Button32.Name)
                     _activeItemCode = 9
-                    button = GetButton32()
+                    button = Button32
                     AxisHelper.EditLabelFont(button, PlotStructure.Legend.Label, StringTable.ReadString(48847), FormKind)
-                    SetButton32(CType(button, RenlevoControls.ButtonNC))
+                    Button32 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetButton3().Name)
+                Case (ButtonName = Button3.Name)
                     _activeItemCode = 34
-                    button = GetButton3()
+                    button = Button3
                     AxisHelper.EditLabelFont(button, PlotStructure.Legend.Label2, StringTable.ReadString(48910), FormKind)
-                    SetButton3(CType(button, RenlevoControls.ButtonNC))
+                    Button3 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetButton13().Name)
+                Case (ButtonName = Button13.Name)
                     _activeItemCode = 10
-                    button = GetButton13()
+                    button = Button13
                     AxisHelper.EditLabelFont(button, PlotStructure.Axis(0).Ref.Label, StringTable.ReadString(48973), FormKind)
-                    SetButton132(CType(button, RenlevoControls.ButtonNC))
+                    Button13 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetResetButton2().Name)
+                Case (ButtonName = ResetButton2.Name)
                     _activeItemCode = 61
-                    button = GetResetButton2()
+                    button = ResetButton2
                     AxisHelper.EditLabelFont(button, PlotStructure.DataLabel, StringTable.ReadString(52164), FormKind)
-                    SetResetButton(CType(button, RenlevoControls.ButtonNC))
+                    ResetButton2 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetApplyButton().Name)
+                Case (ButtonName = ApplyButton.Name)
                     _activeItemCode = 62
                     If PlotStructure.PD.Orientation = 0 Then
                         x = 12
@@ -222,61 +222,61 @@ Partial Class ForestPlotFrm
                     End If
                     AxisHelper.EditTextLine(0, x, StringTable.ReadString(52229), PlotStructure.DataLabel, FormKind)
 
-                Case (ButtonName = GetButtonControl15().Name)
+                Case (ButtonName = ButtonControl15.Name)
                     _activeItemCode = 11
-                    button = GetButtonControl15()
+                    button = ButtonControl15
                     AxisHelper.EditLabelFont(button, PlotStructure.Axis(1).Ref.Label, StringTable.ReadString(49048), FormKind)
-                    SetButtonControl15(CType(button, RenlevoControls.ButtonNC))
+                    ButtonControl15 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetButtonControl17().Name)
+                Case (ButtonName = ButtonControl17.Name)
                     _activeItemCode = 12
-                    button = GetButtonControl17()
+                    button = ButtonControl17
                     AxisHelper.EditLabelFont(button, PlotStructure.Axis(2).Ref.Label, StringTable.ReadString(49125), FormKind)
-                    SetButton01(CType(button, RenlevoControls.ButtonNC))
+                    ButtonControl17 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetButton14().Name)
+                Case (ButtonName = Button14.Name)
                     _activeItemCode = 13
-                    button = GetButton14()
+                    button = Button14
                     AxisHelper.EditLabelFont(button, PlotStructure.Axis(3).Ref.Label, StringTable.ReadString(49198), FormKind)
-                    SetButton14(CType(button, RenlevoControls.ButtonNC))
+                    Button14 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetButton8().Name)
+                Case (ButtonName = Button8.Name)
                     _activeItemCode = 14
-                    button = GetButton8()
+                    button = Button8
                     AxisHelper.EditLabelFont(button, PlotStructure.Axis(0).Label, StringTable.ReadString(87381), FormKind)
-                    SetButton8(CType(button, RenlevoControls.ButtonNC))
+                    Button8 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetButtonControl13().Name)
+                Case (ButtonName = ButtonControl13.Name)
                     _activeItemCode = 15
-                    button = GetButtonControl13()
+                    button = ButtonControl13
                     AxisHelper.EditLabelFont(button, PlotStructure.Axis(1).Label, StringTable.ReadString(87488), FormKind)
-                    SetButtonControl13(CType(button, RenlevoControls.ButtonNC))
+                    ButtonControl13 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetButton9().Name)
+                Case (ButtonName = Button9.Name)
                     _activeItemCode = 16
-                    button = GetButton9()
+                    button = Button9
                     AxisHelper.EditLabelFont(button, PlotStructure.Axis(2).Label, StringTable.ReadString(87595), FormKind)
-                    SetButton9(CType(button, RenlevoControls.ButtonNC))
+                    Button9 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetButtonControl11().Name)
+                Case (ButtonName = ButtonControl11.Name)
                     _activeItemCode = 17
-                    button = GetButtonControl11()
+                    button = ButtonControl11
                     AxisHelper.EditLabelFont(button, PlotStructure.Axis(3).Label, StringTable.ReadString(87698), FormKind)
-                    SetButtonControl11(CType(button, RenlevoControls.ButtonNC))
+                    ButtonControl11 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetButton043().Name)
+                Case (ButtonName = Button043.Name)
                     _activeItemCode = 18
-                    button = GetButton043()
+                    button = Button043
                     ' Entry 0 of GLab is the entry shared by all groups. It is edited directly,
                     ' without a list selection.
                     AxisHelper.EditLabelFont(button, PlotStructure.Legend.GLab(0).TxT, StringTable.ReadString(49581), FormKind)
-                    SetButton043(CType(button, RenlevoControls.ButtonNC))
+                    Button043 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetButton063().Name)
+                Case (ButtonName = Button063.Name)
                     _activeItemCode = 19
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), PlotStructure.Legend.GLab(0).TxT, FormKind)
 
-                Case (ButtonName = GetButton052().Name)
+                Case (ButtonName = Button052.Name)
                     _activeItemCode = 20
                     ' The list row is 0-based and GroupOrder is 1-based, so the row plus 1 is
                     ' looked up to get the group number. The caption shows that group number, not
@@ -284,105 +284,105 @@ Partial Class ForestPlotFrm
                     x = PlotStructure.Legend.GroupOrder(GetCheckedListBox18().SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) + x.ToString + StringTable.ReadString(49740), PlotStructure.Legend.GLab(x).TxT, FormKind)
 
-                Case (ButtonName = GetForestButton().Name)
+                Case (ButtonName = ForestButton.Name)
                     _activeItemCode = 21
                     x = PlotStructure.Legend.GroupOrder(GetCheckedListBox18().SelectedIndex + 1)
-                    button = GetForestButton()
+                    button = ForestButton
                     AxisHelper.EditLabelFont(button, PlotStructure.Legend.GLab(x).TxT, StringTable.ReadString(49713) + x.ToString + StringTable.ReadString(49767), FormKind)
-                    SetForestButton(CType(button, RenlevoControls.ButtonNC))
+                    ForestButton = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetLayoutFontButton().Name)
+                Case (ButtonName = LayoutFontButton.Name)
                     _activeItemCode = 22
-                    button = GetLayoutFontButton()
+                    button = LayoutFontButton
                     ' TLab(0) is the entry shared by all legend labels. _pendingText is only part
                     ' of the caption.
                     AxisHelper.EditLabelFont(button, PlotStructure.Legend.TLab(0).TxT, StringTable.ReadString(49824) + _pendingText + StringTable.ReadString(49767), FormKind)
-                    SetLayoutFontButton(CType(button, RenlevoControls.ButtonNC))
+                    LayoutFontButton = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetLabelFontButton().Name)
+                Case (ButtonName = LabelFontButton.Name)
                     _activeItemCode = 23
                     ' _legendIndexMap turns the selected row plus 1 into the TLab index.
                     ' _legendNames is indexed with the same mapped value.
                     x = _legendIndexMap(GetCheckedListBox1().SelectedIndex + 1)
-                    button = GetLabelFontButton()
+                    button = LabelFontButton
                     AxisHelper.EditLabelFont(button, PlotStructure.Legend.TLab(x).TxT, StringTable.ReadString(49824) + _pendingText + StringTable.ReadString(49839) + _legendNames(x) + StringTable.ReadString(49844), FormKind)
-                    SetLabelFontButton(CType(button, RenlevoControls.ButtonNC))
+                    LabelFontButton = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetLayoutShiftButton().Name)
+                Case (ButtonName = LayoutShiftButton.Name)
                     _activeItemCode = 24
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49824) + _pendingText + StringTable.ReadString(49740), PlotStructure.Legend.TLab(0).TxT, FormKind)
 
-                Case (ButtonName = GetLabelShiftButton().Name)
+                Case (ButtonName = LabelShiftButton.Name)
                     _activeItemCode = 25
                     y = _legendIndexMap(GetCheckedListBox1().SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49824) + _pendingText + StringTable.ReadString(49839) + _legendNames(y) + StringTable.ReadString(49903), PlotStructure.Legend.TLab(y).TxT, FormKind)
 
-                Case (ButtonName = GetButton012().Name)
+                Case (ButtonName = Button012.Name)
                     _activeItemCode = 26
-                    button = GetButton012()
+                    button = Button012
                     AxisHelper.EditLabelFont(button, PlotStructure.Legend.VLab(0).TxT, StringTable.ReadString(49932), FormKind)
-                    SetButton012(CType(button, RenlevoControls.ButtonNC))
+                    Button012 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetButton053().Name)
+                Case (ButtonName = Button053.Name)
                     _activeItemCode = 27
                     ' _vLabOrder and _sLabOrder map list rows to VLab and SLab indexes in the same
                     ' way GroupOrder does for GLab.
                     x = _vLabOrder(GetCheckedListBox17().SelectedIndex + 1)
-                    button = GetButton053()
+                    button = Button053
                     AxisHelper.EditLabelFont(button, PlotStructure.Legend.VLab(x).TxT, StringTable.ReadString(50023) + x.ToString + StringTable.ReadString(49767), FormKind)
-                    SetButton052(CType(button, RenlevoControls.ButtonNC))
+                    Button053 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetButton07().Name)
+                Case (ButtonName = Button07.Name)
                     _activeItemCode = 28
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), PlotStructure.Legend.VLab(0).TxT, FormKind)
 
-                Case (ButtonName = GetButton04().Name)
+                Case (ButtonName = Button04.Name)
                     _activeItemCode = 29
                     y = _vLabOrder(GetCheckedListBox17().SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) + y.ToString + StringTable.ReadString(49740), PlotStructure.Legend.VLab(y).TxT, FormKind)
 
-                Case (ButtonName = GetButton033().Name)
+                Case (ButtonName = Button033.Name)
                     _activeItemCode = 30
-                    button = GetButton033()
+                    button = Button033
                     AxisHelper.EditLabelFont(button, PlotStructure.Legend.SLab(0).TxT, StringTable.ReadString(50121), FormKind)
-                    SetButton033(CType(button, RenlevoControls.ButtonNC))
+                    Button033 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetButton072().Name)
+                Case (ButtonName = Button072.Name)
                     _activeItemCode = 31
                     x = _sLabOrder(GetCheckedListBox16().SelectedIndex + 1)
-                    button = GetButton072()
+                    button = Button072
                     AxisHelper.EditLabelFont(button, PlotStructure.Legend.SLab(x).TxT, StringTable.ReadString(50216) + x.ToString + StringTable.ReadString(49767), FormKind)
-                    SetButton07(CType(button, RenlevoControls.ButtonNC))
+                    Button072 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetButton022().Name)
+                Case (ButtonName = Button022.Name)
                     _activeItemCode = 32
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), PlotStructure.Legend.SLab(0).TxT, FormKind)
 
-                Case (ButtonName = GetButton062().Name)
+                Case (ButtonName = Button062.Name)
                     _activeItemCode = 33
                     y = _sLabOrder(GetCheckedListBox16().SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) + y.ToString + StringTable.ReadString(49740), PlotStructure.Legend.SLab(y).TxT, FormKind)
 
-                Case (ButtonName = GetButton28().Name)
+                Case (ButtonName = Button28.Name)
                     _activeItemCode = 35
                     x = PlotStructure.Legend.GroupOrder(GetCheckedListBox18().SelectedIndex + 1)
-                    button = GetButton28()
+                    button = Button28
                     AxisHelper.EditLabelFont(button, PlotStructure.Legend.GLab(x).Title, StringTable.ReadString(50322), FormKind)
-                    SetButton28(CType(button, RenlevoControls.ButtonNC))
+                    Button28 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetButton27().Name)
+                Case (ButtonName = Button27.Name)
                     _activeItemCode = 36
                     x = PlotStructure.Legend.GroupOrder(GetCheckedListBox18().SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) + x.ToString + StringTable.ReadString(50403), PlotStructure.Legend.GLab(x).Title, FormKind)
 
-                Case (ButtonName = GetButton22().Name)
+                Case (ButtonName = Button22.Name)
                     _activeItemCode = 37
                     y = _legendIndexMap(GetCheckedListBox1().SelectedIndex + 1)
-                    button = GetButton22()
+                    button = Button22
                     AxisHelper.EditLabelFont(button, PlotStructure.Legend.TLab(y).Title, StringTable.ReadString(50430), FormKind)
-                    SetButton2(CType(button, RenlevoControls.ButtonNC))
+                    Button22 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetButton1().Name)
+                Case (ButtonName = button1.Name)
                     _activeItemCode = 38
                     y = _legendIndexMap(GetCheckedListBox1().SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49824) + _pendingText + StringTable.ReadString(50523) + y.ToString + StringTable.ReadString(50403), PlotStructure.Legend.TLab(y).Title, FormKind)
@@ -392,62 +392,62 @@ Partial Class ForestPlotFrm
                     y = _vLabOrder(GetCheckedListBox17().SelectedIndex + 1)
                     button = GetButton31()
                     AxisHelper.EditLabelFont(button, PlotStructure.Legend.VLab(y).Title, StringTable.ReadString(50526), FormKind)
-                    SetButton31(CType(button, RenlevoControls.ButtonNC))
+                    Button31 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetButton30().Name)
+                Case (ButtonName = Button30.Name)
                     _activeItemCode = 40
                     y = _vLabOrder(GetCheckedListBox17().SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) + y.ToString + StringTable.ReadString(50403), PlotStructure.Legend.VLab(y).Title, FormKind)
 
-                Case (ButtonName = GetButton36().Name)
+                Case (ButtonName = Button36.Name)
                     _activeItemCode = 41
                     y = _sLabOrder(GetCheckedListBox16().SelectedIndex + 1)
                     button = GetButton31()
                     AxisHelper.EditLabelFont(button, PlotStructure.Legend.SLab(y).Title, StringTable.ReadString(50526), FormKind)
-                    SetButton31(CType(button, RenlevoControls.ButtonNC))
+                    Button31 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetButton35().Name)
+                Case (ButtonName = Button35.Name)
                     _activeItemCode = 42
                     y = _sLabOrder(GetCheckedListBox16().SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) + y.ToString + StringTable.ReadString(50403), PlotStructure.Legend.SLab(y).Title, FormKind)
 
-                Case (ButtonName = GetButton11().Name)
+                Case (ButtonName = Button11.Name)
                     _activeItemCode = 201
-                    button = GetButton11()
+                    button = Button11
                     ' The last argument is 0 for axes 0 and 1 and 1 for axes 2 and 3. Minor ticks
                     ' are offered here only for axes 0 and 1.
                     AxisHelper.EditTickmarks(0, button, PlotStructure.Axis(0).Line, PlotStructure.Axis(0).TickMajor, StringTable.ReadString(87801), 0, FormKind)
-                    SetButton112(CType(button, RenlevoControls.ButtonNC))
+                    Button11 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetButton12().Name)
+                Case (ButtonName = Button12.Name)
                     _activeItemCode = 202
-                    button = GetButton12()
+                    button = Button12
                     AxisHelper.EditTickmarks(0, button, PlotStructure.Axis(0).Line, PlotStructure.Axis(0).TickMinor, StringTable.ReadString(87872), 0, FormKind)
-                    SetButton12(CType(button, RenlevoControls.ButtonNC))
+                    Button12 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetButton03().Name)
+                Case (ButtonName = Button03.Name)
                     _activeItemCode = 203
-                    button = GetButton03()
+                    button = Button03
                     AxisHelper.EditTickmarks(0, button, PlotStructure.Axis(1).Line, PlotStructure.Axis(1).TickMajor, StringTable.ReadString(87943), 0, FormKind)
-                    SetButton032(CType(button, RenlevoControls.ButtonNC))
+                    Button03 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetButton023().Name)
+                Case (ButtonName = Button023.Name)
                     _activeItemCode = 204
-                    button = GetButton023()
+                    button = Button023
                     AxisHelper.EditTickmarks(0, button, PlotStructure.Axis(1).Line, PlotStructure.Axis(1).TickMinor, StringTable.ReadString(88014), 0, FormKind)
-                    SetButton022(CType(button, RenlevoControls.ButtonNC))
+                    Button023 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetButton10().Name)
+                Case (ButtonName = button10.Name)
                     _activeItemCode = 205
-                    button = GetButton10()
+                    button = button10
                     AxisHelper.EditTickmarks(0, button, PlotStructure.Axis(2).Line, PlotStructure.Axis(2).TickMajor, StringTable.ReadString(88085), 1, FormKind)
-                    SetButton10(CType(button, RenlevoControls.ButtonNC))
+                    button10 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetButton042().Name)
+                Case (ButtonName = Button042.Name)
                     _activeItemCode = 207
-                    button = GetButton042()
+                    button = Button042
                     AxisHelper.EditTickmarks(0, button, PlotStructure.Axis(3).Line, PlotStructure.Axis(3).TickMajor, StringTable.ReadString(88140), 1, FormKind)
-                    SetButton04(CType(button, RenlevoControls.ButtonNC))
+                    Button042 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = GetCopyButton().Name)
                     _activeItemCode = 209
@@ -457,60 +457,60 @@ Partial Class ForestPlotFrm
                     _activeItemCode = 210
                     AxisHelper.EditNumberFormat(StringTable.ReadString(88240), PlotStructure.Axis(1).Ref.Format, FormKind)
 
-                Case (ButtonName = GetSaveButton().Name)
+                Case (ButtonName = SaveButton.Name)
                     _activeItemCode = 211
                     AxisHelper.EditNumberFormat(StringTable.ReadString(88285), PlotStructure.DataLabelFormat, FormKind)
 
                 ' Both buttons open the same scaling editor, which covers axes 0 and 1 together.
-                Case (ButtonName = GetButtonSlot1().Name OrElse ButtonName = GetButtonSlot4().Name)
+                Case (ButtonName = GetButtonSlot1().Name OrElse ButtonName = ButtonSlot4.Name)
                     _activeItemCode = 218
                     AxisHelper.EditAxisScaling(PlotStructure.Axis(0), PlotStructure.Axis(1), _majorTicksOn01, _dataOffset, StringTable.ReadString(88320), FormKind, False)
 
                 ' This and the next case open the same dialog with the same arguments. Only
                 ' _activeItemCode differs.
-                Case (ButtonName = GetButtonSlot3().Name)
+                Case (ButtonName = ButtonSlot3.Name)
                     _activeItemCode = 219
                     PlotFormFactory.ShowAxisExtendDialog(PlotStructure.Meta, StringTable.ReadString(51528), FormKind)
 
-                Case (ButtonName = GetButtonSlot2().Name)
+                Case (ButtonName = ButtonSlot2.Name)
                     _activeItemCode = 220
                     PlotFormFactory.ShowAxisExtendDialog(PlotStructure.Meta, StringTable.ReadString(51528), FormKind)
 
                     'Comments
-                Case (ButtonName = GetButton02().Name)
+                Case (ButtonName = Button02.Name)
                     _activeItemCode = 321
-                    button = GetButton02()
+                    button = Button02
                     ' The comment list row plus 1 gives the comment index, the same mapping used
                     ' by the remove case.
                     AxisHelper.EditLabelFont(button, PlotStructure.Labs.Comments(GetCheckedListBox22().SelectedIndex + 1), StringTable.ReadString(51897), FormKind)
-                    SetButton02(CType(button, RenlevoControls.ButtonNC))
+                    Button02 = CType(button, RenlevoControls.ButtonNC)
 
-                Case (ButtonName = GetCloseButton().Name)
+                Case (ButtonName = CloseButton.Name)
                     _activeItemCode = 561
                     AxisHelper.ShowLineFormDialog(StringTable.ReadString(88397), PlotStructure.BarS.ConnectBetweenMeans.Line, PlotStructure.BarS.ConnectBetweenMeans.LineAddEnds, True, StringTable.ReadString(78172), Enums._SourceType.Fills, PlotStructure.BarS.FillGroups, FormKind, False, 0)
 
-                Case (ButtonName = GetRunButton().Name)
+                Case (ButtonName = RunButton.Name)
                     _activeItemCode = 562
                     AxisHelper.ShowLineFormDialog(StringTable.ReadString(88460), PlotStructure.BarS.ConnectWithinMeans.Line, PlotStructure.BarS.ConnectWithinMeans.LineAddEnds, False, StringTable.ReadString(78172), Enums._SourceType.Fills, PlotStructure.BarS.FillGroups, FormKind, False, 0)
 
-                Case (ButtonName = GetRefreshButton().Name)
+                Case (ButtonName = RefreshButton.Name)
                     _activeItemCode = 557
                     ' The border editor uses the short overload, with no fill groups.
                     AxisHelper.ShowLineFormDialog(StringTable.ReadString(78149), PlotStructure.BarS.Border.Line, PlotStructure.BarS.Border.LineAddEnds, FormKind)
 
-                Case (ButtonName = GetExportButton().Name)
+                Case (ButtonName = ExportButton.Name)
                     _activeItemCode = 558
                     AxisHelper.ShowLineFormDialog(StringTable.ReadString(88521), PlotStructure.BarS.Line.Line, PlotStructure.BarS.Line.LineAddEnds, True, StringTable.ReadString(88554), Enums._SourceType.Fills, PlotStructure.BarS.FillGroups, FormKind, False, 0)
 
-                Case (ButtonName = GetCancelButton().Name)
+                Case (ButtonName = CancelButton.Name)
                     _activeItemCode = 559
                     AxisHelper.ShowSymbolFormatDialog(StringTable.ReadString(181957), PlotStructure.BarS.SymGroups, FormKind)
 
-                Case (ButtonName = GetExitButton().Name)
+                Case (ButtonName = ExitButton.Name)
                     _activeItemCode = 560
                     AxisHelper.ShowFillDialog3(StringTable.ReadString(78172), PlotStructure.BarS.FillGroups, FormKind)
 
-                Case (ButtonName = GetForestButtonTwo().Name)
+                Case (ButtonName = ForestButtonTwo.Name)
                     ' Adding a reference line raises the count first, so NumLines - 1 below is the
                     ' previous last line. Its style is cloned so the new line starts with the same
                     ' look but can be edited without changing the old one. This needs at least one
@@ -562,7 +562,7 @@ Partial Class ForestPlotFrm
                     FillLineList(PlotStructure.NumLines - 1)
                     FillLegendLabelList(PlotStructure.NumLines - 1)
 
-                Case (ButtonName = GetButtonSlot9().Name)
+                Case (ButtonName = ButtonSlot9.Name)
                     r = GetCheckedListBox20().SelectedIndex + 1
                     ' At least one line is always kept, since adding a line clones the last one. r
                     ' is the 1-based index of the selected row.
@@ -575,7 +575,7 @@ Partial Class ForestPlotFrm
                         FillLegendLabelList(PlotStructure.NumLines - 1)
                     End If
 
-                Case (ButtonName = GetButton01().Name)
+                Case (ButtonName = Button01.Name)
                     'Comments
                     PlotStructure.Labs.NumComments = PlotStructure.Labs.NumComments + 1
                     ReDim Preserve PlotStructure.Labs.Comments(PlotStructure.Labs.NumComments)
@@ -593,7 +593,7 @@ Partial Class ForestPlotFrm
                     End With
                     FillCommentList(PlotStructure.Labs.NumComments - 1)
 
-                Case (ButtonName = GetButtonSlot11().Name)
+                Case (ButtonName = ButtonSlot11.Name)
                     r = GetCheckedListBox22().SelectedIndex + 1
                     ' The last remaining comment cannot be removed, because adding a comment
                     ' clones from it.
@@ -603,7 +603,7 @@ Partial Class ForestPlotFrm
                         FillCommentList(r - 1)
                     End If
 
-                Case (ButtonName = GetButton032().Name)
+                Case (ButtonName = Button032.Name)
                     ' The row is read before the add, so the group list is refilled around the row
                     ' that was selected when the button was pressed.
                     r = GetCheckedListBox21().SelectedIndex + 1
@@ -630,7 +630,7 @@ Partial Class ForestPlotFrm
                     FillExtraGroupList(r)
                     FillExtraRefList(PlotStructure.ExtraSymbols.NumRefs)
 
-                Case (ButtonName = GetButtonSlot10().Name)
+                Case (ButtonName = ButtonSlot10.Name)
                     r = GetCheckedListBox21().SelectedIndex + 1
                     ' x is the group count before removal. m keeps the new selection inside the
                     ' shorter list, e.g. with 3 groups, removing row 3 gives m = 2.
@@ -652,7 +652,7 @@ Partial Class ForestPlotFrm
                         FillExtraRefList(m)
                     End If
 
-                Case (ButtonName = GetButtonSlot6().Name)
+                Case (ButtonName = ButtonSlot6.Name)
                     'order
                     y = GetCheckedListBox18().SelectedIndex + 1
                     ' y is the 1-based position. Position 1 is already the top and 0 means nothing
@@ -669,7 +669,7 @@ Partial Class ForestPlotFrm
                             FillGroupList(y - 2)
                     End Select
 
-                Case (ButtonName = GetButtonSlot5().Name)
+                Case (ButtonName = ButtonSlot5.Name)
                     ' The group order has NumSyms positions. The entry at position NumSyms cannot
                     ' move down, and no redraw follows.
                     x = PlotStructure.NumSyms
@@ -683,38 +683,38 @@ Partial Class ForestPlotFrm
                             FillGroupList(y)
                     End Select
 
-                Case (ButtonName = GetButtonSlot8().Name)
+                Case (ButtonName = ButtonSlot8.Name)
                     listBox = GetListBoxSlot1()
                     ' The first argument selects the kind of move. OK goes in as an argument, and
                     ' the redraw at the end reads it after the call. The list box is written back
                     ' because the call can change its items.
                     PlotRenderer3.ShiftSelectedItems(0, PlotStructure.Legend.NumEntryOrder, PlotStructure.Legend.EntryOrder, listBox, OK)
-                    SetListBoxSlot1(listBox)
+                    ListBoxSlot1 = listBox
 
-                Case (ButtonName = GetButtonSlot7().Name)
+                Case (ButtonName = ButtonSlot7.Name)
                     listBox = GetListBoxSlot1()
                     PlotRenderer3.ShiftSelectedItems(1, PlotStructure.Legend.NumEntryOrder, PlotStructure.Legend.EntryOrder, listBox, OK)
-                    SetListBoxSlot1(listBox)
+                    ListBoxSlot1 = listBox
 
-                Case (ButtonName = GetButtonSlot13().Name)
+                Case (ButtonName = ButtonSlot13.Name)
                     listBox = GetListBoxSlot2()
                     PlotRenderer3.ShiftSelectedItems(0, PlotStructure.NumOrder, PlotStructure.Order, listBox, OK)
-                    SetListBoxSlot2(listBox)
+                    ListBoxSlot2 = listBox
 
-                Case (ButtonName = GetButtonSlot12().Name)
+                Case (ButtonName = ButtonSlot12.Name)
                     listBox = GetListBoxSlot2()
                     PlotRenderer3.ShiftSelectedItems(1, PlotStructure.NumOrder, PlotStructure.Order, listBox, OK)
-                    SetListBoxSlot2(listBox)
+                    ListBoxSlot2 = listBox
 
-                Case (ButtonName = GetButtonSlot15().Name)
+                Case (ButtonName = ButtonSlot15.Name)
                     listBox = GetListBoxSlot2()
                     PlotRenderer3.ShiftSelectedItems(2, PlotStructure.NumOrder, PlotStructure.Order, listBox, OK)
-                    SetListBoxSlot2(listBox)
+                    ListBoxSlot2 = listBox
 
-                Case (ButtonName = GetButtonSlot14().Name)
+                Case (ButtonName = ButtonSlot14.Name)
                     listBox = GetListBoxSlot2()
                     PlotRenderer3.ShiftSelectedItems(3, PlotStructure.NumOrder, PlotStructure.Order, listBox, OK)
-                    SetListBoxSlot2(listBox)
+                    ListBoxSlot2 = listBox
 
                 ' This only sets a flag. The redraw below still runs.
                 Case (ButtonName = Button01().Name)

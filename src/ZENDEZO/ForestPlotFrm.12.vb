@@ -21,63 +21,63 @@ Partial Public NotInheritable Class ForestPlotFrm
                 ' The list index is shifted by one before the map lookup. Row 2 reads
                 ' _legendIndexMap(3), and no selection (-1) reads entry 0.
                 PlotStructure.Legend.TLab(_legendIndexMap(GetCheckedListBox1().SelectedIndex + 1)).TxT.Text = GetTrendLineLabelCombo().Text
-            Case GetComboBox8().Name
-                PlotStructure.Axis(0).Label.Text = GetComboBox8().Text
-            Case GetComboBoxControl02().Name
-                PlotStructure.Axis(1).Label.Text = GetComboBoxControl02().Text
-            Case GetComboBox9().Name
-                PlotStructure.Axis(2).Label.Text = GetComboBox9().Text
-            Case GetComboBoxControl01().Name
-                PlotStructure.Axis(3).Label.Text = GetComboBoxControl01().Text
-            Case GetComboBox7().Name
-                PlotStructure.Labs.Title1(2).Text = GetComboBox7().Text
-            Case GetComboBox62().Name
-                PlotStructure.Labs.Title2(2).Text = GetComboBox62().Text
-            Case GetComboBox5().Name
-                PlotStructure.Labs.Title1(3).Text = GetComboBox5().Text
-            Case GetComboBox42().Name
-                PlotStructure.Labs.Title2(3).Text = GetComboBox42().Text
-            Case GetComboBox04().Name
-                PlotStructure.Labs.Title1(0).Text = GetComboBox04().Text
-            Case GetComboBox03().Name
-                PlotStructure.Labs.Title2(0).Text = GetComboBox03().Text
-            Case GetComboBox02().Name
-                PlotStructure.Labs.Title1(1).Text = GetComboBox02().Text
-            Case GetComboBox013().Name
-                PlotStructure.Labs.Title2(1).Text = GetComboBox013().Text
-            Case GetComboBox3().Name
-                PlotStructure.Legend.Label.Text = GetComboBox3().Text
-            Case GetComboBox25().Name
-                PlotStructure.Legend.Label2.Text = GetComboBox25().Text
-            Case GetComboBoxSlot4().Name
+            Case ComboBox8.Name
+                PlotStructure.Axis(0).Label.Text = ComboBox8.Text
+            Case ComboBoxControl02.Name
+                PlotStructure.Axis(1).Label.Text = ComboBoxControl02.Text
+            Case ComboBox9.Name
+                PlotStructure.Axis(2).Label.Text = ComboBox9.Text
+            Case ComboBoxControl01.Name
+                PlotStructure.Axis(3).Label.Text = ComboBoxControl01.Text
+            Case ComboBox7.Name
+                PlotStructure.Labs.Title1(2).Text = ComboBox7.Text
+            Case ComboBox62.Name
+                PlotStructure.Labs.Title2(2).Text = ComboBox62.Text
+            Case ComboBox5.Name
+                PlotStructure.Labs.Title1(3).Text = ComboBox5.Text
+            Case ComboBox42.Name
+                PlotStructure.Labs.Title2(3).Text = ComboBox42.Text
+            Case ComboBox04.Name
+                PlotStructure.Labs.Title1(0).Text = ComboBox04.Text
+            Case ComboBox03.Name
+                PlotStructure.Labs.Title2(0).Text = ComboBox03.Text
+            Case ComboBox02.Name
+                PlotStructure.Labs.Title1(1).Text = ComboBox02.Text
+            Case ComboBox013.Name
+                PlotStructure.Labs.Title2(1).Text = ComboBox013.Text
+            Case ComboBox3.Name
+                PlotStructure.Legend.Label.Text = ComboBox3.Text
+            Case ComboBox25.Name
+                PlotStructure.Legend.Label2.Text = ComboBox25.Text
+            Case ComboBoxSlot4.Name
                 ' Axes 0 and 1 share one reference maximum. Axis 1 copies the value stored in axis
                 ' 0, so both always end up equal.
-                PlotStructure.Axis(0).Ref.MaxHold = GetComboBoxSlot4().Text
+                PlotStructure.Axis(0).Ref.MaxHold = ComboBoxSlot4.Text
                 PlotStructure.Axis(1).Ref.MaxHold = PlotStructure.Axis(0).Ref.MaxHold
                 _exGroupsChanged = 1
-            Case GetComboBoxSlot5().Name
-                PlotStructure.Axis(0).Ref.MinHold = GetComboBoxSlot5().Text
+            Case ComboBoxSlot5.Name
+                PlotStructure.Axis(0).Ref.MinHold = ComboBoxSlot5.Text
                 PlotStructure.Axis(1).Ref.MinHold = PlotStructure.Axis(0).Ref.MinHold
                 _exGroupsChanged = 1
-            Case GetComboBox4().Name
+            Case ComboBox4.Name
                 ' Axes 3 and 2 are paired the same way, with axis 3 as the source. These limits do
                 ' not set _exGroupsChanged.
-                PlotStructure.Axis(3).Ref.MaxHold = GetComboBox4().Text
+                PlotStructure.Axis(3).Ref.MaxHold = ComboBox4.Text
                 PlotStructure.Axis(2).Ref.MaxHold = PlotStructure.Axis(3).Ref.MaxHold
-            Case GetComboBox52().Name
-                PlotStructure.Axis(3).Ref.MinHold = GetComboBox52().Text
+            Case ComboBox52.Name
+                PlotStructure.Axis(3).Ref.MinHold = ComboBox52.Text
                 PlotStructure.Axis(2).Ref.MinHold = PlotStructure.Axis(3).Ref.MinHold
-            Case GetComboBoxSlot8().Name
-                PlotStructure.Axis(0).Ref.MaxLineStr = GetComboBoxSlot8().Text
+            Case ComboBoxSlot8.Name
+                PlotStructure.Axis(0).Ref.MaxLineStr = ComboBoxSlot8.Text
                 PlotStructure.Axis(1).Ref.MaxLineStr = PlotStructure.Axis(0).Ref.MaxLineStr
             Case ComboBox01().Name
                 PlotStructure.Axis(0).Ref.MinLineStr = ComboBox01().Text
                 PlotStructure.Axis(1).Ref.MinLineStr = PlotStructure.Axis(0).Ref.MinLineStr
-            Case GetComboBoxSlot6().Name
-                PlotStructure.Axis(3).Ref.MaxLineStr = GetComboBoxSlot6().Text
+            Case ComboBoxSlot6.Name
+                PlotStructure.Axis(3).Ref.MaxLineStr = ComboBoxSlot6.Text
                 PlotStructure.Axis(2).Ref.MaxLineStr = PlotStructure.Axis(3).Ref.MaxLineStr
-            Case GetComboBoxSlot7().Name
-                PlotStructure.Axis(3).Ref.MinLineStr = GetComboBoxSlot7().Text
+            Case ComboBoxSlot7.Name
+                PlotStructure.Axis(3).Ref.MinLineStr = ComboBoxSlot7.Text
                 PlotStructure.Axis(2).Ref.MinLineStr = PlotStructure.Axis(3).Ref.MinLineStr
             Case ComboBox05().Name
                 PlotStructure.Axis(3).CrossesAxis = ComboBox05().Text
@@ -87,26 +87,26 @@ Partial Public NotInheritable Class ForestPlotFrm
                 PlotStructure.Axis(0).CrossesAxis = ComboBox02().Text
             Case ComboBox03().Name
                 PlotStructure.Axis(1).CrossesAxis = ComboBox03().Text
-            Case GetOrderComboBox().Name
+            Case OrderComboBox.Name
                 _exGroupsChanged = 1
                 ' Unparsable text gives 0. The value is then made positive, and 0 becomes 1.0.
                 ' "-2.5" gives 2.5, and "abc" gives 1.0.
-                NumberParser.ParseNumberOrZero(GetOrderComboBox().Text, PlotStructure.Ex.XMin)
+                NumberParser.ParseNumberOrZero(OrderComboBox.Text, PlotStructure.Ex.XMin)
                 PlotStructure.Ex.XMin = Math.Abs(PlotStructure.Ex.XMin)
                 If PlotStructure.Ex.XMin = 0 Then PlotStructure.Ex.XMin = 1.0
-            Case GetScaleComboBox().Name
+            Case ScaleComboBox.Name
                 _exGroupsChanged = 1
-                NumberParser.ParseNumberOrZero(GetScaleComboBox().Text, PlotStructure.Ex.XMax)
+                NumberParser.ParseNumberOrZero(ScaleComboBox.Text, PlotStructure.Ex.XMax)
                 PlotStructure.Ex.XMax = Math.Abs(PlotStructure.Ex.XMax)
                 If PlotStructure.Ex.XMax = 0 Then PlotStructure.Ex.XMax = 1.0
-            Case GetColorComboBox().Name
+            Case ColorComboBox.Name
                 _exGroupsChanged = 1
                 ' A zero result is replaced by 1.0, so this value is never zero here.
-                PlotStructure.Ex.Y2Min = ListSamples.ClampAbsInteger(GetColorComboBox().Text, 1, 100000000)
+                PlotStructure.Ex.Y2Min = ListSamples.ClampAbsInteger(ColorComboBox.Text, 1, 100000000)
                 If PlotStructure.Ex.Y2Min = 0 Then PlotStructure.Ex.Y2Min = 1.0
-            Case GetFontComboBox().Name
+            Case FontComboBox.Name
                 _exGroupsChanged = 1
-                PlotStructure.Ex.Y2Max = ListSamples.ClampAbsInteger(GetFontComboBox().Text, 1, 100000000)
+                PlotStructure.Ex.Y2Max = ListSamples.ClampAbsInteger(FontComboBox.Text, 1, 100000000)
                 If PlotStructure.Ex.Y2Max = 0 Then PlotStructure.Ex.Y2Max = 1.0
             Case ComboBox12().Name
                 _exGroupsChanged = 1
@@ -134,22 +134,22 @@ Partial Public NotInheritable Class ForestPlotFrm
                 PlotStructure.GridLine2(1).Txt = ComboBox07().Text
                 PlotFormFactory.BuildExtraLines(PlotStructure.NumExtraLines, PlotStructure.ExtraLines, PlotStructure.ExtraLineAddEnds, PlotStructure.GridLine1(0), PlotStructure.GridLine2(0), PlotStructure.GridLine1(1), PlotStructure.GridLine2(1))
                 RebuildVerticalLabels()
-            Case GetSortComboBox().Name
-                PlotStructure.BarExtendLine.Txt = GetSortComboBox().Text
-            Case GetComboBox12().Name
+            Case SortComboBox.Name
+                PlotStructure.BarExtendLine.Txt = SortComboBox.Text
+            Case ComboBox12.Name
                 ' Zero or unparsable input falls back to 10.0. Negative input is made positive.
-                NumberParser.ParseNumberOrZero(GetComboBox12().Text, PlotStructure.SizePercentMin)
+                NumberParser.ParseNumberOrZero(ComboBox12.Text, PlotStructure.SizePercentMin)
                 PlotStructure.SizePercentMin = Math.Abs(PlotStructure.SizePercentMin)
                 If PlotStructure.SizePercentMin = 0 Then PlotStructure.SizePercentMin = 10.0
-            Case GetComboBox2().Name
+            Case ComboBox2.Name
                 ' Zero or unparsable input falls back to 100.0, and the result is capped at
                 ' 5000.0. "-6000" gives 6000, then 5000.
-                NumberParser.ParseNumberOrZero(GetComboBox2().Text, PlotStructure.SizePercentMax)
+                NumberParser.ParseNumberOrZero(ComboBox2.Text, PlotStructure.SizePercentMax)
                 PlotStructure.SizePercentMax = Math.Abs(PlotStructure.SizePercentMax)
                 If PlotStructure.SizePercentMax = 0 Then PlotStructure.SizePercentMax = 100.0
                 If PlotStructure.SizePercentMax > 5000.0 Then PlotStructure.SizePercentMax = 5000.0
-            Case GetComboBox32().Name
-                PlotStructure.AverageLabel = GetComboBox32().Text
+            Case ComboBox32.Name
+                PlotStructure.AverageLabel = ComboBox32.Text
         End Select
         ' Runs for every change once the form is initialized, including a box whose Name matches
         ' no Case.

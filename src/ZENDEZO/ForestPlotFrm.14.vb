@@ -24,44 +24,44 @@ Namespace ZENDEZO
         ElseIf ctlName = GetSpinBox03().Name Then
           lay = PlotStructure.Labs.Comments(GetCheckedListBox22().SelectedIndex + 1).LayType
           PlotStructure.Labs.Comments(GetCheckedListBox22().SelectedIndex + 1).ShiftH(lay) = CInt(GetSpinBox03().Value)
-        ElseIf ctlName = GetSpinBoxD().Name Then
-          PlotStructure.PD.DataWidth = CInt(GetSpinBoxD().Value)
-        ElseIf ctlName = GetSpinBoxE().Name Then
-          PlotStructure.PD.DataHeight = CInt(GetSpinBoxE().Value)
-        ElseIf ctlName = GetSpinBox19().Name Then
-          PlotStructure.Legend.MarginInside(0) = CInt(GetSpinBox19().Value)
-        ElseIf ctlName = GetSpinBox18().Name Then
-          PlotStructure.Legend.MarginInside(1) = CInt(GetSpinBox18().Value)
-        ElseIf ctlName = GetSpinBox17().Name Then
-          PlotStructure.Legend.MarginInside(2) = CInt(GetSpinBox17().Value)
-        ElseIf ctlName = GetSpinBox16().Name Then
-          PlotStructure.Legend.MarginInside(3) = CInt(GetSpinBox16().Value)
-        ElseIf ctlName = GetSpinBox15().Name Then
-          PlotStructure.Legend.MarginInsideBetweenColumns = CInt(GetSpinBox15().Value)
-        ElseIf ctlName = GetSpinBox14().Name Then
-          PlotStructure.Legend.MarginBetweenRowSections = CInt(GetSpinBox14().Value)
-        ElseIf ctlName = GetSpinBox44().Name Then
-          PlotStructure.Legend.MarginInsideBetweenSymText = CInt(GetSpinBox44().Value)
-        ElseIf ctlName = GetSpinBoxF().Name Then
-          PlotStructure.Legend.Margin(0) = CInt(GetSpinBoxF().Value)
-        ElseIf ctlName = GetSpinBox7().Name Then
-          PlotStructure.Legend.Margin(1) = CInt(GetSpinBox7().Value)
-        ElseIf ctlName = GetSpinBox10().Name Then
-          PlotStructure.Legend.Margin(2) = CInt(GetSpinBox10().Value)
-        ElseIf ctlName = GetSpinBox13().Name Then
-          PlotStructure.Legend.Margin(3) = CInt(GetSpinBox13().Value)
-        ElseIf ctlName = GetSpinBox05().Name Then
-          PlotStructure.Legend.SpacingAfter = CInt(GetSpinBox05().Value)
-        ElseIf ctlName = GetSpinBox06().Name Then
-          PlotStructure.Legend.SpacingBefore = CInt(GetSpinBox06().Value)
-        ElseIf ctlName = GetSpinBoxC().Name Then
-          PlotStructure.Legend.ShiftV = CInt(GetSpinBoxC().Value)
-        ElseIf ctlName = GetSpinBoxB().Name Then
-          PlotStructure.Legend.ShiftH = CInt(GetSpinBoxB().Value)
-        ElseIf ctlName = GetSpinBox42().Name Then
+        ElseIf ctlName = SpinBoxD.Name Then
+          PlotStructure.PD.DataWidth = CInt(SpinBoxD.Value)
+        ElseIf ctlName = SpinBoxE.Name Then
+          PlotStructure.PD.DataHeight = CInt(SpinBoxE.Value)
+        ElseIf ctlName = SpinBox19.Name Then
+          PlotStructure.Legend.MarginInside(0) = CInt(SpinBox19.Value)
+        ElseIf ctlName = SpinBox18.Name Then
+          PlotStructure.Legend.MarginInside(1) = CInt(SpinBox18.Value)
+        ElseIf ctlName = SpinBox17.Name Then
+          PlotStructure.Legend.MarginInside(2) = CInt(SpinBox17.Value)
+        ElseIf ctlName = SpinBox16.Name Then
+          PlotStructure.Legend.MarginInside(3) = CInt(SpinBox16.Value)
+        ElseIf ctlName = SpinBox15.Name Then
+          PlotStructure.Legend.MarginInsideBetweenColumns = CInt(SpinBox15.Value)
+        ElseIf ctlName = SpinBox14.Name Then
+          PlotStructure.Legend.MarginBetweenRowSections = CInt(SpinBox14.Value)
+        ElseIf ctlName = SpinBox44.Name Then
+          PlotStructure.Legend.MarginInsideBetweenSymText = CInt(SpinBox44.Value)
+        ElseIf ctlName = SpinBoxF.Name Then
+          PlotStructure.Legend.Margin(0) = CInt(SpinBoxF.Value)
+        ElseIf ctlName = SpinBox7.Name Then
+          PlotStructure.Legend.Margin(1) = CInt(SpinBox7.Value)
+        ElseIf ctlName = SpinBox10.Name Then
+          PlotStructure.Legend.Margin(2) = CInt(SpinBox10.Value)
+        ElseIf ctlName = SpinBox13.Name Then
+          PlotStructure.Legend.Margin(3) = CInt(SpinBox13.Value)
+        ElseIf ctlName = SpinBox05.Name Then
+          PlotStructure.Legend.SpacingAfter = CInt(SpinBox05.Value)
+        ElseIf ctlName = SpinBox06.Name Then
+          PlotStructure.Legend.SpacingBefore = CInt(SpinBox06.Value)
+        ElseIf ctlName = SpinBoxC.Name Then
+          PlotStructure.Legend.ShiftV = CInt(SpinBoxC.Value)
+        ElseIf ctlName = SpinBoxB.Name Then
+          PlotStructure.Legend.ShiftH = CInt(SpinBoxB.Value)
+        ElseIf ctlName = SpinBox42.Name Then
           ' Entry 0 is set by its own spin box, apart from the entries chosen through the list.
           With PlotStructure.Legend.SLab(0)
-            .SymbolSize = CInt(GetSpinBox42().Value)
+            .SymbolSize = CInt(SpinBox42.Value)
           End With
         ElseIf ctlName = GetSpinBox33().Name Then
           ' _sLabOrder maps a list position to an SLab index. For example, SelectedIndex 2 reads
@@ -69,9 +69,9 @@ Namespace ZENDEZO
           With PlotStructure.Legend.SLab(_sLabOrder(GetCheckedListBox16().SelectedIndex + 1))
             .SymbolSize = CInt(GetSpinBox33().Value)
           End With
-        ElseIf ctlName = GetSpinBox042().Name Then
+        ElseIf ctlName = SpinBox042.Name Then
           With PlotStructure.Legend.GLab(0)
-            .SymbolSize = CInt(GetSpinBox042().Value)
+            .SymbolSize = CInt(SpinBox042.Value)
           End With
         ElseIf ctlName = GetForestSpinBoxTwo().Name Then
           ' GroupOrder maps the selected list position to a GLab index. It is not a direct index
@@ -99,62 +99,62 @@ Namespace ZENDEZO
           With PlotStructure.Legend.SLab(_sLabOrder(GetCheckedListBox16().SelectedIndex + 1))
             .VerticalSpace = CInt(GetSpinBox12().Value)
           End With
-        ElseIf ctlName = GetWidthSpin().Name Then
+        ElseIf ctlName = WidthSpin.Name Then
           With PlotStructure.Legend.TLab(0)
-            .Width = CInt(GetWidthSpin().Value)
+            .Width = CInt(WidthSpin.Value)
           End With
         ElseIf ctlName = GetLabelWidthSpin().Name Then
           With PlotStructure.Legend.TLab(_legendIndexMap(GetCheckedListBox1().SelectedIndex + 1))
             .Width = CInt(GetLabelWidthSpin().Value)
           End With
-        ElseIf ctlName = GetLengthSpin().Name Then
+        ElseIf ctlName = _lengthSpin.Name Then
           With PlotStructure.Legend.TLab(0)
-            .Length = CInt(GetLengthSpin().Value)
+            .Length = CInt(_lengthSpin.Value)
           End With
         ElseIf ctlName = GetLabelLengthSpin().Name Then
           With PlotStructure.Legend.TLab(_legendIndexMap(GetCheckedListBox1().SelectedIndex + 1))
             .Length = CInt(GetLabelLengthSpin().Value)
           End With
-        ElseIf ctlName = GetSpinBox032().Name Then
+        ElseIf ctlName = SpinBox032.Name Then
           With PlotStructure.Legend.VLab(0)
-            .Width = CInt(GetSpinBox032().Value)
+            .Width = CInt(SpinBox032.Value)
           End With
         ElseIf ctlName = GetSpinBox02().Name Then
           With PlotStructure.Legend.VLab(_vLabOrder(GetCheckedListBox17().SelectedIndex + 1))
             .Width = CInt(GetSpinBox02().Value)
           End With
-        ElseIf ctlName = GetSpinBox04().Name Then
+        ElseIf ctlName = SpinBox04.Name Then
           With PlotStructure.Legend.VLab(0)
-            .Length = CInt(GetSpinBox04().Value)
+            .Length = CInt(SpinBox04.Value)
           End With
         ElseIf ctlName = GetSpinBox013().Name Then
           With PlotStructure.Legend.VLab(_vLabOrder(GetCheckedListBox17().SelectedIndex + 1))
             .Length = CInt(GetSpinBox013().Value)
           End With
-        ElseIf ctlName = GetSpinBox012().Name Then
+        ElseIf ctlName = SpinBox012.Name Then
           ' The spin box names do not follow the slot order. 043 sets Margin(0), 033 sets
           ' Margin(1), 012 sets Margin(2) and 023 sets Margin(3).
-          PlotStructure.PD.Margin(2) = CInt(GetSpinBox012().Value)
-        ElseIf ctlName = GetSpinBox023().Name Then
-          PlotStructure.PD.Margin(3) = CInt(GetSpinBox023().Value)
-        ElseIf ctlName = GetSpinBox043().Name Then
-          PlotStructure.PD.Margin(0) = CInt(GetSpinBox043().Value)
-        ElseIf ctlName = GetSpinBox033().Name Then
-          PlotStructure.PD.Margin(1) = CInt(GetSpinBox033().Value)
-        ElseIf ctlName = GetSpinBoxNc47().Name Then
-          PlotStructure.PD.BackgroundTransparency = CInt(GetSpinBoxNc47().Value)
-        ElseIf ctlName = GetSpinBoxNc46().Name Then
-          PlotStructure.PD.InteriorTransparency = CInt(GetSpinBoxNc46().Value)
-        ElseIf ctlName = GetSpinBoxA().Name Then
-          PlotStructure.Legend.Transparency = CInt(GetSpinBoxA().Value)
-        ElseIf ctlName = GetSpinBoxG().Name Then
+          PlotStructure.PD.Margin(2) = CInt(SpinBox012.Value)
+        ElseIf ctlName = SpinBox023.Name Then
+          PlotStructure.PD.Margin(3) = CInt(SpinBox023.Value)
+        ElseIf ctlName = SpinBox043.Name Then
+          PlotStructure.PD.Margin(0) = CInt(SpinBox043.Value)
+        ElseIf ctlName = SpinBox033.Name Then
+          PlotStructure.PD.Margin(1) = CInt(SpinBox033.Value)
+        ElseIf ctlName = SpinBoxNc47.Name Then
+          PlotStructure.PD.BackgroundTransparency = CInt(SpinBoxNc47.Value)
+        ElseIf ctlName = SpinBoxNc46.Name Then
+          PlotStructure.PD.InteriorTransparency = CInt(SpinBoxNc46.Value)
+        ElseIf ctlName = SpinBoxA.Name Then
+          PlotStructure.Legend.Transparency = CInt(SpinBoxA.Value)
+        ElseIf ctlName = SpinBoxG.Name Then
           ' Records that the group counts were edited. This handler only ever sets the flag to 1
           ' and never clears it.
           _exGroupsChanged = 1
-          PlotStructure.Ex.NumGrp1s = CInt(GetSpinBoxG().Value)
-        ElseIf ctlName = GetScaleSpinBox().Name Then
+          PlotStructure.Ex.NumGrp1s = CInt(SpinBoxG.Value)
+        ElseIf ctlName = ScaleSpinBox.Name Then
           _exGroupsChanged = 1
-          PlotStructure.Ex.NumGrp2s = CInt(GetScaleSpinBox().Value)
+          PlotStructure.Ex.NumGrp2s = CInt(ScaleSpinBox.Value)
         End If
         ' The plot is redrawn after every change once the form is initialized, even when no branch
         ' matched the sender.

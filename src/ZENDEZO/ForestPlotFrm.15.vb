@@ -29,79 +29,79 @@ Partial Public NotInheritable Class ForestPlotFrm
             ' are not contiguous (outside skips 12, inside uses 0-5, 7, 10 and 12), so keep each
             ' pairing exactly as written.
             Select Case RB.Name
-                Case GetForestRadioButton13().Name
+                Case ForestRadioButton13.Name
                     PlotStructure.Legend.Inside = 0
                     PlotStructure.Legend.Position = 0
-                Case GetForestRadioButton12().Name
+                Case ForestRadioButton12.Name
                     PlotStructure.Legend.Inside = 0
                     PlotStructure.Legend.Position = 1
-                Case GetForestRadioButton11().Name
+                Case ForestRadioButton11.Name
                     PlotStructure.Legend.Inside = 0
                     PlotStructure.Legend.Position = 2
-                Case GetForestRadioButton10().Name
+                Case ForestRadioButton10.Name
                     PlotStructure.Legend.Inside = 0
                     PlotStructure.Legend.Position = 3
-                Case GetForestRadioButton9().Name
+                Case ForestRadioButton9.Name
                     PlotStructure.Legend.Inside = 0
                     PlotStructure.Legend.Position = 4
-                Case GetForestRadioButton8().Name
+                Case ForestRadioButton8.Name
                     PlotStructure.Legend.Inside = 0
                     PlotStructure.Legend.Position = 5
-                Case GetForestRadioButton4().Name
+                Case ForestRadioButton4.Name
                     PlotStructure.Legend.Inside = 0
                     PlotStructure.Legend.Position = 6
-                Case GetForestRadioButton3().Name
+                Case ForestRadioButton3.Name
                     PlotStructure.Legend.Inside = 0
                     PlotStructure.Legend.Position = 7
-                Case GetForestRadioButton2().Name
+                Case ForestRadioButton2.Name
                     PlotStructure.Legend.Inside = 0
                     PlotStructure.Legend.Position = 8
-                Case GetForestRadioButton7().Name
+                Case ForestRadioButton7.Name
                     PlotStructure.Legend.Inside = 0
                     PlotStructure.Legend.Position = 9
-                Case GetForestRadioButton6().Name
+                Case ForestRadioButton6.Name
                     PlotStructure.Legend.Inside = 0
                     PlotStructure.Legend.Position = 10
-                Case GetForestRadioButton5().Name
+                Case ForestRadioButton5.Name
                     PlotStructure.Legend.Inside = 0
                     PlotStructure.Legend.Position = 11
-                Case GetRadioButton04().Name
+                Case RadioButton04.Name
                     PlotStructure.Legend.Inside = 0
                     PlotStructure.Legend.Position = 13
-                Case GetRadioButton03().Name
+                Case RadioButton03.Name
                     PlotStructure.Legend.Inside = 0
                     PlotStructure.Legend.Position = 14
-                Case GetRadioButton02().Name
+                Case RadioButton02.Name
                     PlotStructure.Legend.Inside = 0
                     PlotStructure.Legend.Position = 15
-                Case GetRadioButton01().Name
+                Case RadioButton01.Name
                     PlotStructure.Legend.Inside = 0
                     PlotStructure.Legend.Position = 16
-                Case GetForestRadioButton1().Name
+                Case ForestRadioButton1.Name
                     PlotStructure.Legend.Inside = 1
                     PlotStructure.Legend.Position = 0
-                Case GetForestRadioButton21().Name
+                Case ForestRadioButton21.Name
                     PlotStructure.Legend.Inside = 1
                     PlotStructure.Legend.Position = 1
-                Case GetForestRadioButton20().Name
+                Case ForestRadioButton20.Name
                     PlotStructure.Legend.Inside = 1
                     PlotStructure.Legend.Position = 2
-                Case GetForestRadioButton16().Name
+                Case ForestRadioButton16.Name
                     PlotStructure.Legend.Inside = 1
                     PlotStructure.Legend.Position = 3
-                Case GetForestRadioButton15().Name
+                Case ForestRadioButton15.Name
                     PlotStructure.Legend.Inside = 1
                     PlotStructure.Legend.Position = 4
-                Case GetForestRadioButton14().Name
+                Case ForestRadioButton14.Name
                     PlotStructure.Legend.Inside = 1
                     PlotStructure.Legend.Position = 5
-                Case GetForestRadioButton19().Name
+                Case ForestRadioButton19.Name
                     PlotStructure.Legend.Inside = 1
                     PlotStructure.Legend.Position = 7
-                Case GetForestRadioButton18().Name
+                Case ForestRadioButton18.Name
                     PlotStructure.Legend.Inside = 1
                     PlotStructure.Legend.Position = 12
-                Case GetForestRadioButton17().Name
+                Case ForestRadioButton17.Name
                     PlotStructure.Legend.Inside = 1
                     PlotStructure.Legend.Position = 10
             End Select
@@ -133,25 +133,25 @@ Partial Public NotInheritable Class ForestPlotFrm
         Else
             If RB.Checked Then
                 Select Case RB.Name
-                    Case GetLinearRadioButton2().Name
+                    Case LinearRadioButton2.Name
                         ' A change of orientation moves the labels, so the label layout is rebuilt
                         ' before the redraw.
                         PlotStructure.PlotData.Orientation = 1
                         ForestPlotRenderer.SetForestPlotLabelLayout(PlotStructure)
-                    Case GetLogRadioButton2().Name
+                    Case LogRadioButton2.Name
                         PlotStructure.PlotData.Orientation = 0
                         ForestPlotRenderer.SetForestPlotLabelLayout(PlotStructure)
-                    Case GetRadioButton2().Name
+                    Case RadioButton2.Name
                         PlotStructure.BarExtendLine.Active = 0
-                    Case GetRadioButton1().Name
+                    Case RadioButton1.Name
                         PlotStructure.BarExtendLine.Active = 1
-                    Case GetLogRadioButton().Name
+                    Case LogRadioButton.Name
                         PlotStructure.BarS.BarOrDot = Enums._BarOrDot.Bar
                         ' Switching between bar and dot changes which controls apply and what they
                         ' are called, so visibility and captions are refreshed together.
                         ApplyBarOrDotVisibility()
                         RefreshCaptions()
-                    Case GetLinearRadioButton().Name
+                    Case LinearRadioButton.Name
                         PlotStructure.BarS.BarOrDot = Enums._BarOrDot.Dot
                         ApplyBarOrDotVisibility()
                         RefreshCaptions()
@@ -171,11 +171,11 @@ Partial Public NotInheritable Class ForestPlotFrm
         Dim cB As ComboBox = DirectCast(sender, System.Windows.Forms.ComboBox)
 
         Select Case cB.Name
-            Case GetComboBox023().Name
-                PlotStructure.Legend.VLabColorSource = GetComboBox023().SelectedIndex
+            Case ComboBox023.Name
+                PlotStructure.Legend.VLabColorSource = ComboBox023.SelectedIndex
 
-            Case GetComboBox022().Name
-                PlotStructure.Legend.VLabWidthSource = GetComboBox022().SelectedIndex
+            Case ComboBox022.Name
+                PlotStructure.Legend.VLabWidthSource = ComboBox022.SelectedIndex
                 ' A width source of 0 disables the matching width controls; any other value
                 ' enables them.
                 If PlotStructure.Legend.VLabWidthSource = 0 Then
@@ -187,20 +187,20 @@ Partial Public NotInheritable Class ForestPlotFrm
             Case GetComboBox01().Name
                 PlotStructure.Legend.SLabColorSource = GetComboBox01().SelectedIndex
 
-            Case GetSelectorComboBox().Name
-                PlotStructure.Legend.ActiveOnlyIfMultiGroups = GetSelectorComboBox().SelectedIndex
+            Case SelectorComboBox.Name
+                PlotStructure.Legend.ActiveOnlyIfMultiGroups = SelectorComboBox.SelectedIndex
 
-            Case GetComboBox48().Name
-                PlotStructure.Legend.EntryDirection = GetComboBox48().SelectedIndex
+            Case ComboBox48.Name
+                PlotStructure.Legend.EntryDirection = ComboBox48.SelectedIndex
 
-            Case GetComboBox45().Name
-                PlotStructure.Legend.NumColumns = GetComboBox45().SelectedIndex
+            Case ComboBox45.Name
+                PlotStructure.Legend.NumColumns = ComboBox45.SelectedIndex
 
-            Case GetColorSourceCombo().Name
-                PlotStructure.Legend.TLabColorSource = GetColorSourceCombo().SelectedIndex
+            Case ColorSourceCombo.Name
+                PlotStructure.Legend.TLabColorSource = ColorSourceCombo.SelectedIndex
 
-            Case GetWidthSourceCombo().Name
-                PlotStructure.Legend.TLabWidthSource = GetWidthSourceCombo().SelectedIndex
+            Case WidthSourceCombo.Name
+                PlotStructure.Legend.TLabWidthSource = WidthSourceCombo.SelectedIndex
                 If PlotStructure.Legend.TLabWidthSource = 0 Then
                     GetLayoutPanel().Enabled = False
                 Else
@@ -210,32 +210,32 @@ Partial Public NotInheritable Class ForestPlotFrm
             Case GetComboBox012().Name
                 PlotStructure.Legend.GLabColorSource = GetComboBox012().SelectedIndex
 
-            Case GetComboBox22().Name
-                PlotStructure.Legend.GLabUseActualSymSize = GetComboBox22().SelectedIndex
+            Case ComboBox22.Name
+                PlotStructure.Legend.GLabUseActualSymSize = ComboBox22.SelectedIndex
 
             Case GetComboBox24().Name
                 PlotStructure.Legend.GLabSymDisplayType = GetComboBox24().SelectedIndex
 
-            Case GetComboBox38().Name
-                PlotStructure.Legend.SLabUseActualSymSize = GetComboBox38().SelectedIndex
+            Case ComboBox38.Name
+                PlotStructure.Legend.SLabUseActualSymSize = ComboBox38.SelectedIndex
 
-            Case GetComboBox36().Name
-                PlotStructure.Legend.SLabDisplayAsSquares = GetComboBox36().SelectedIndex
+            Case ComboBox36.Name
+                PlotStructure.Legend.SLabDisplayAsSquares = ComboBox36.SelectedIndex
 
-            Case GetComboBox20().Name
-                PlotStructure.Legend.VertSpacingType = GetComboBox20().SelectedIndex
+            Case ComboBox20.Name
+                PlotStructure.Legend.VertSpacingType = ComboBox20.SelectedIndex
 
-            Case GetWeightComboBox().Name
-                PlotStructure.DataLabelPosition = GetWeightComboBox().SelectedIndex
+            Case WeightComboBox.Name
+                PlotStructure.DataLabelPosition = WeightComboBox.SelectedIndex
 
-            Case GetComboBoxSlot2().Name
-                PlotStructure.Axis(0).LogBaseId = GetComboBoxSlot2().SelectedIndex
+            Case ComboBoxSlot2.Name
+                PlotStructure.Axis(0).LogBaseId = ComboBoxSlot2.SelectedIndex
                 ' Log base and log format are copied from axis 0 to axis 1, so both axes always
                 ' share them.
                 PlotStructure.Axis(1).LogBaseId = PlotStructure.Axis(0).LogBaseId
 
-            Case GetComboBoxSlot3().Name
-                PlotStructure.Axis(0).LogFormat = GetComboBoxSlot3().SelectedIndex
+            Case ComboBoxSlot3.Name
+                PlotStructure.Axis(0).LogFormat = ComboBoxSlot3.SelectedIndex
                 PlotStructure.Axis(1).LogFormat = PlotStructure.Axis(0).LogFormat
 
             Case GetComboBoxSlot1().Name

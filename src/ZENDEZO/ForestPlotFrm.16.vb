@@ -23,85 +23,85 @@ Partial Public NotInheritable Class ForestPlotFrm
 			Case SplitButton01().Name
 				m = SplitButton01()
 				PlotRenderer3.DrawLinePreview(I, m, PlotStructure.PlotData.BackgroundFrame)
-				SetSplitButton01(m)
+				SplitButton01 = m
 			Case GetSplitButton01().Name
 				m = GetSplitButton01()
 				PlotRenderer3.DrawLinePreview(I, m, PlotStructure.Axis(0).Line)
-				SetSplitButton012(m)
+				SplitButton01 = m
 			Case GetSplitButton10().Name
 				m = GetSplitButton10()
 				PlotRenderer3.DrawLinePreview(I, m, PlotStructure.Axis(1).Line)
-				SetSplitButton10(m)
+				SplitButton10 = m
 			Case GetSplitButton11().Name
 				m = GetSplitButton11()
 				PlotRenderer3.DrawLinePreview(I, m, PlotStructure.Axis(2).Line)
-				SetSplitButton11(m)
+				SplitButton11 = m
 			Case GetSplitButton02().Name
 				m = GetSplitButton02()
 				PlotRenderer3.DrawLinePreview(I, m, PlotStructure.Axis(3).Line)
-				SetSplitButton02(m)
+				SplitButton02 = m
 			Case GetExportSplitButton().Name
 				m = GetExportSplitButton()
 				PlotRenderer3.DrawLinePreview(I, m, PlotStructure.BarS.ConnectBetweenMeans.Line)
-				SetExportSplitButton(m)
+				ExportSplitButton = m
 			Case GetSplitButtonA().Name
 				m = GetSplitButtonA()
 				PlotRenderer3.DrawLinePreview(I, m, PlotStructure.Legend.Frame)
-				SetSplitButtonA(m)
+				SplitButtonA = m
 			Case GetSplitButton06().Name
 				m = GetSplitButton06()
 				PlotRenderer3.DrawLinePreview(I, m, PlotStructure.Axis(0).GridMajor.Line)
-				SetSplitButton06(m)
+				SplitButton06 = m
 				' Runs after the preview call, so axis 1 receives the major grid style just chosen
 				' for axis 0 and both axes draw alike.
 				PlotStructure.Axis(1).GridMajor.Line = CType(PlotStructure.Axis(0).GridMajor.Line.Clone, LegendStructures.LineGroupsStructure)
 			Case GetSplitButton05().Name
 				m = GetSplitButton05()
 				PlotRenderer3.DrawLinePreview(I, m, PlotStructure.Axis(0).GridMinor.Line)
-				SetSplitButton05(m)
+				SplitButton05 = m
 				' Same mirroring for the minor grid, from axis 0 to axis 1.
 				PlotStructure.Axis(1).GridMinor.Line = CType(PlotStructure.Axis(0).GridMinor.Line.Clone, LegendStructures.LineGroupsStructure)
 			Case GetSplitButton09().Name
 				m = GetSplitButton09()
 				PlotRenderer3.DrawLinePreview(I, m, PlotStructure.Axis(3).GridMajor.Line)
-				SetSplitButton09(m)
+				SplitButton09 = m
 				' Here axis 3 is the source and axis 2 receives the copy.
 				PlotStructure.Axis(2).GridMajor.Line = CType(PlotStructure.Axis(3).GridMajor.Line.Clone, LegendStructures.LineGroupsStructure)
 			Case GetSplitButton12().Name
 				m = GetSplitButton12()
 				PlotRenderer3.DrawLinePreview(I, m, PlotStructure.Axis(3).GridMinor.Line)
-				SetSplitButton1(m)
+				SplitButton12 = m
 				PlotStructure.Axis(2).GridMinor.Line = CType(PlotStructure.Axis(3).GridMinor.Line.Clone, LegendStructures.LineGroupsStructure)
 			Case GetPrintSplitButton().Name
 				m = GetPrintSplitButton()
 				PlotRenderer3.DrawLinePreview(I, m, PlotStructure.BarExtendLine.Line)
-				SetPrintSplitButton(m)
+				PrintSplitButton = m
 			Case GetSplitButton04().Name
 				m = GetSplitButton04()
 				PlotRenderer3.DrawLinePreview(I, m, PlotStructure.GridLine1(1).Line)
-				SetSplitButton04(m)
+				SplitButton04 = m
 			Case GetSplitButton03().Name
 				m = GetSplitButton03()
 				PlotRenderer3.DrawLinePreview(I, m, PlotStructure.GridLine2(1).Line)
-				SetSplitButton03(m)
+				SplitButton03 = m
 			Case GetSplitButton08().Name
 				m = GetSplitButton08()
 				PlotRenderer3.DrawLinePreview(I, m, PlotStructure.GridLine1(0).Line)
-				SetSplitButton08(m)
+				SplitButton08 = m
 			Case GetSplitButton07().Name
 				m = GetSplitButton07()
 				PlotRenderer3.DrawLinePreview(I, m, PlotStructure.GridLine2(0).Line)
-				SetSplitButton07(m)
+				SplitButton07 = m
 			Case GetForestSplitButton().Name
 				m = GetForestSplitButton()
 				' The line that gets the style follows the selection in the checked list box,
 				' offset by one like the style index.
 				PlotRenderer3.DrawLinePreview(I, m, PlotStructure.Line(GetCheckedListBox20().SelectedIndex + 1).Line)
-				SetForestSplitButton(m)
+				ForestSplitButton = m
 			Case GetPrintPreviewSplitButton().Name
 				m = GetPrintPreviewSplitButton()
 				PlotRenderer3.DrawLinePreview(I, m, PlotStructure.AverageLine)
-				SetPrintPreviewSplitButton(m)
+				PrintPreviewSplitButton = m
 		End Select
 		' Redraws once, whichever branch ran.
 		StartRedraw()

@@ -25,32 +25,32 @@ Partial Public NotInheritable Class ForestPlotFrm
             ' then hands it to its setter, in that order.
             ThisButton = GetSplitButton01()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55254), ThisButton, PlotStructure.Axis(0).Line, PlotStructure.Axis(0).LineAddEnds, FormKind)
-            SetSplitButton012(DirectCast(ThisButton, RenlevoControls.SplitButton))
+            SplitButton01 = DirectCast(ThisButton, RenlevoControls.SplitButton)
         ElseIf S = GetSplitButton10().Name Then
             _activeItemCode = 302
             ThisButton = GetSplitButton10()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55297), ThisButton, PlotStructure.Axis(1).Line, PlotStructure.Axis(1).LineAddEnds, FormKind)
-            SetSplitButton10(DirectCast(ThisButton, RenlevoControls.SplitButton))
+            SplitButton10 = DirectCast(ThisButton, RenlevoControls.SplitButton)
         ElseIf S = GetSplitButton11().Name Then
             _activeItemCode = 303
             ThisButton = GetSplitButton11()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55342), ThisButton, PlotStructure.Axis(2).Line, PlotStructure.Axis(2).LineAddEnds, FormKind)
-            SetSplitButton11(DirectCast(ThisButton, RenlevoControls.SplitButton))
+            SplitButton11 = DirectCast(ThisButton, RenlevoControls.SplitButton)
         ElseIf S = GetSplitButton02().Name Then
             _activeItemCode = 304
             ThisButton = GetSplitButton02()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55383), ThisButton, PlotStructure.Axis(3).Line, PlotStructure.Axis(3).LineAddEnds, FormKind)
-            SetSplitButton02(DirectCast(ThisButton, RenlevoControls.SplitButton))
+            SplitButton02 = DirectCast(ThisButton, RenlevoControls.SplitButton)
         ElseIf S = GetExportSplitButton().Name Then ' Means connect line
             _activeItemCode = 573
             ThisButton = GetExportSplitButton()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88694), ThisButton, PlotStructure.BarS.ConnectBetweenMeans.Line, PlotStructure.BarS.ConnectBetweenMeans.LineAddEnds, FormKind)
-            SetExportSplitButton(DirectCast(ThisButton, RenlevoControls.SplitButton))
+            ExportSplitButton = DirectCast(ThisButton, RenlevoControls.SplitButton)
         ElseIf S = GetSplitButton06().Name Then
             _activeItemCode = 305
             ThisButton = GetSplitButton06()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88771), ThisButton, PlotStructure.Axis(0).GridMajor.Line, PlotStructure.Axis(0).GridMajor.LineAddEnds, FormKind)
-            SetSplitButton06(DirectCast(ThisButton, RenlevoControls.SplitButton))
+            SplitButton06 = DirectCast(ThisButton, RenlevoControls.SplitButton)
             ' The two horizontal axes share one major grid style. Axis 1 receives a clone of axis
             ' 0's line after the dialog closes, so it gets the edited value. Only the line is
             ' copied, not LineAddEnds.
@@ -59,7 +59,7 @@ Partial Public NotInheritable Class ForestPlotFrm
             _activeItemCode = 306
             ThisButton = GetSplitButton05()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88852), ThisButton, PlotStructure.Axis(0).GridMinor.Line, PlotStructure.Axis(0).GridMinor.LineAddEnds, FormKind)
-            SetSplitButton05(DirectCast(ThisButton, RenlevoControls.SplitButton))
+            SplitButton05 = DirectCast(ThisButton, RenlevoControls.SplitButton)
             ' Axis 1 receives a clone of axis 0's minor grid line after the edit. LineAddEnds is
             ' not paired.
             PlotStructure.Axis(1).GridMinor.Line = PlotStructure.Axis(0).GridMinor.Line.Clone 'pair
@@ -67,7 +67,7 @@ Partial Public NotInheritable Class ForestPlotFrm
             _activeItemCode = 307
             ThisButton = GetSplitButton09()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88933), ThisButton, PlotStructure.Axis(3).GridMajor.Line, PlotStructure.Axis(3).GridMajor.LineAddEnds, FormKind)
-            SetSplitButton09(DirectCast(ThisButton, RenlevoControls.SplitButton))
+            SplitButton09 = DirectCast(ThisButton, RenlevoControls.SplitButton)
             ' The vertical pair runs the other way: axis 3 is edited and axis 2 receives the
             ' clone.
             PlotStructure.Axis(2).GridMajor.Line = PlotStructure.Axis(3).GridMajor.Line.Clone 'pair
@@ -75,49 +75,49 @@ Partial Public NotInheritable Class ForestPlotFrm
             _activeItemCode = 308
             ThisButton = GetSplitButton12()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88990), ThisButton, PlotStructure.Axis(3).GridMinor.Line, PlotStructure.Axis(3).GridMinor.LineAddEnds, FormKind)
-            SetSplitButton1(DirectCast(ThisButton, RenlevoControls.SplitButton))
+            SplitButton12 = DirectCast(ThisButton, RenlevoControls.SplitButton)
             ' Axis 2 receives a clone of axis 3's minor grid line after the edit.
             PlotStructure.Axis(2).GridMinor.Line = PlotStructure.Axis(3).GridMinor.Line.Clone 'pair
         ElseIf S = GetPrintSplitButton().Name Then
             _activeItemCode = 333
             ThisButton = GetPrintSplitButton()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(182241), ThisButton, PlotStructure.BarExtendLine.Line, PlotStructure.BarExtendLine.LineAddEnds, FormKind)
-            SetPrintSplitButton(DirectCast(ThisButton, RenlevoControls.SplitButton))
+            PrintSplitButton = DirectCast(ThisButton, RenlevoControls.SplitButton)
         ElseIf S = GetSplitButton04().Name Then ' Line
             _activeItemCode = 309
             ThisButton = GetSplitButton04()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89132), ThisButton, PlotStructure.GridLine1(1).Line, PlotStructure.GridLine1(1).LineAddEnds, FormKind)
-            SetSplitButton04(DirectCast(ThisButton, RenlevoControls.SplitButton))
+            SplitButton04 = DirectCast(ThisButton, RenlevoControls.SplitButton)
 
         ElseIf S = GetSplitButton03().Name Then ' Line
             _activeItemCode = 310
             ThisButton = GetSplitButton03()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89211), ThisButton, PlotStructure.GridLine2(1).Line, PlotStructure.GridLine2(1).LineAddEnds, FormKind)
-            SetSplitButton03(DirectCast(ThisButton, RenlevoControls.SplitButton))
+            SplitButton03 = DirectCast(ThisButton, RenlevoControls.SplitButton)
 
         ElseIf S = GetSplitButton08().Name Then ' Line a
             _activeItemCode = 311
             ThisButton = GetSplitButton08()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89132), ThisButton, PlotStructure.GridLine1(0).Line, PlotStructure.GridLine1(0).LineAddEnds, FormKind)
-            SetSplitButton08(DirectCast(ThisButton, RenlevoControls.SplitButton))
+            SplitButton08 = DirectCast(ThisButton, RenlevoControls.SplitButton)
 
         ElseIf S = GetSplitButton07().Name Then
             _activeItemCode = 312
             ThisButton = GetSplitButton07()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89290), ThisButton, PlotStructure.GridLine2(0).Line, PlotStructure.GridLine2(0).LineAddEnds, FormKind)
-            SetSplitButton07(DirectCast(ThisButton, RenlevoControls.SplitButton))
+            SplitButton07 = DirectCast(ThisButton, RenlevoControls.SplitButton)
 
         ElseIf S = SplitButton01().Name Then
             _activeItemCode = 329
             ThisButton = SplitButton01()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55907), ThisButton, PlotStructure.PlotData.BackgroundFrame, PlotStructure.PlotData.BackgroundFrameAddEnds, FormKind)
-            SetSplitButton01(DirectCast(ThisButton, RenlevoControls.SplitButton))
+            SplitButton01 = DirectCast(ThisButton, RenlevoControls.SplitButton)
 
         ElseIf S = GetSplitButtonA().Name Then
             _activeItemCode = 319
             ThisButton = GetSplitButtonA()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55964), ThisButton, PlotStructure.Legend.Frame, PlotStructure.Legend.FrameAddEnds, FormKind)
-            SetSplitButtonA(DirectCast(ThisButton, RenlevoControls.SplitButton))
+            SplitButtonA = DirectCast(ThisButton, RenlevoControls.SplitButton)
 
         ElseIf S = GetForestSplitButton().Name Then ' Line
             ' Series lines are numbered from 1. For example, the third list entry (index 2) edits
@@ -126,13 +126,13 @@ Partial Public NotInheritable Class ForestPlotFrm
             _activeItemCode = 320
             ThisButton = GetForestSplitButton()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(56013) & I.ToString & StringTable.ReadString(55239), ThisButton, PlotStructure.Line(I).Line, PlotStructure.Line(I).LineAddEnds, FormKind)
-            SetForestSplitButton(DirectCast(ThisButton, RenlevoControls.SplitButton))
+            ForestSplitButton = DirectCast(ThisButton, RenlevoControls.SplitButton)
 
         ElseIf S = GetPrintPreviewSplitButton().Name Then
             _activeItemCode = 322
             ThisButton = GetPrintPreviewSplitButton()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(182296), ThisButton, PlotStructure.AverageLine, PlotStructure.AverageLineAddEnds, FormKind)
-            SetPrintPreviewSplitButton(DirectCast(ThisButton, RenlevoControls.SplitButton))
+            PrintPreviewSplitButton = DirectCast(ThisButton, RenlevoControls.SplitButton)
         End If
 
         ' Redraws after every click, whichever branch ran.
@@ -171,17 +171,17 @@ Partial Public NotInheritable Class ForestPlotFrm
             J = 1
             ThisButton = GetSplitButton2()
             PlotRenderer3.UpdateSplitButtonImage(J, Index, ThisButton, PlotStructure.PlotData.BackgroundFill)
-            SetSplitButton2(ThisButton)
+            SplitButton2 = ThisButton
         ElseIf S = GetSplitButton1().Name Then
             J = 1
             ThisButton = GetSplitButton1()
             PlotRenderer3.UpdateSplitButtonImage(J, Index, ThisButton, PlotStructure.PlotData.InteriorFill)
-            SetSplitButton12(ThisButton)
+            SplitButton1 = ThisButton
         ElseIf S = GetSplitButtonB().Name Then
             J = 1
             ThisButton = GetSplitButtonB()
             PlotRenderer3.UpdateSplitButtonImage(J, Index, ThisButton, PlotStructure.Legend.Fill)
-            SetSplitButtonB(ThisButton)
+            SplitButtonB = ThisButton
         End If
 
         StartRedraw()
@@ -204,17 +204,17 @@ Partial Public NotInheritable Class ForestPlotFrm
             _activeItemCode = 44
             ThisButton = GetSplitButton2()
             PlotRenderer3.EditFill(ThisButton, PlotStructure.PlotData.BackgroundFill, FormKind)
-            SetSplitButton2(DirectCast(ThisButton, RenlevoControls.SplitButton))
+            SplitButton2 = DirectCast(ThisButton, RenlevoControls.SplitButton)
         ElseIf S = GetSplitButton1().Name Then
             _activeItemCode = 45
             ThisButton = GetSplitButton1()
             PlotRenderer3.EditFill(ThisButton, PlotStructure.PlotData.InteriorFill, FormKind)
-            SetSplitButton12(DirectCast(ThisButton, RenlevoControls.SplitButton))
+            SplitButton1 = DirectCast(ThisButton, RenlevoControls.SplitButton)
         ElseIf S = GetSplitButtonB().Name Then
             _activeItemCode = 43
             ThisButton = GetSplitButtonB()
             PlotRenderer3.EditFill(ThisButton, PlotStructure.Legend.Fill, FormKind)
-            SetSplitButtonB(DirectCast(ThisButton, RenlevoControls.SplitButton))
+            SplitButtonB = DirectCast(ThisButton, RenlevoControls.SplitButton)
         End If
 
         StartRedraw()

@@ -49,21 +49,21 @@ Partial Public NotInheritable Class ForestPlotFrm
         With PlotStructure.Legend.GLab(i)
             If Not V Then
                 .Show = 0
-                GetPanel11().Enabled = False
+                panel11.Enabled = False
             Else
                 .Show = 1
-                GetPanel11().Enabled = True
+                panel11.Enabled = True
             End If
 
             ' Flags are stored as integers; only 0 clears a box, any other value checks it.
-            If .CustomFont = 0 Then GetCheckBox023().Checked = False Else GetCheckBox023().Checked = True
-            If .CustomLabel = 0 Then GetCheckBox013().Checked = False Else GetCheckBox013().Checked = True
-            If .CustomLayout = 0 Then GetCheckBox03().Checked = False Else GetCheckBox03().Checked = True
-            If .CustomTitle = 0 Then GetCheckBox262().Checked = False Else GetCheckBox262().Checked = True
-            If .CustomSize = 0 Then GetCheckBox26().Checked = False Else GetCheckBox26().Checked = True
+            If .CustomFont = 0 Then CheckBox023.Checked = False Else CheckBox023.Checked = True
+            If .CustomLabel = 0 Then CheckBox013.Checked = False Else CheckBox013.Checked = True
+            If .CustomLayout = 0 Then CheckBox03.Checked = False Else CheckBox03.Checked = True
+            If .CustomTitle = 0 Then CheckBox262.Checked = False Else CheckBox262.Checked = True
+            If .CustomSize = 0 Then CheckBox26.Checked = False Else CheckBox26.Checked = True
 
-            If .NewColumn = 0 Then GetCheckBox49().Checked = False Else GetCheckBox49().Checked = True
-            If .ShowVertSpace = 0 Then GetCheckBox7().Checked = False Else GetCheckBox7().Checked = True
+            If .NewColumn = 0 Then CheckBox49.Checked = False Else CheckBox49.Checked = True
+            If .ShowVertSpace = 0 Then CheckBox7.Checked = False Else CheckBox7.Checked = True
 
             GetTextBox06().Text = .TxT.Text
             GetTextBox25().Text = .Title.Text
@@ -103,7 +103,7 @@ Partial Public NotInheritable Class ForestPlotFrm
             Dim Num1 As Integer = 0
             Dim LineButton As SplitButton = GetForestSplitButton()
             PlotRenderer3.DrawLinePreview(Num1, LineButton, .Line)
-            SetForestSplitButton(LineButton)
+            ForestSplitButton = LineButton
         End With
 
         FillLegendLabelList(PlotStructure.NumLines - 1)
@@ -173,7 +173,7 @@ Partial Public NotInheritable Class ForestPlotFrm
         If i > 0 Then
             Dim LabelCombo As ComboBox = GetTrendLineLabelCombo()
             ChartHelpers.FillComboFromDelimited(LabelCombo, LabelText(i - 1))
-            SetTrendLineLabelCombo(CType(LabelCombo, ComboBoxNC))
+            TrendLineLabelCombo = CType(LabelCombo, ComboBoxNC)
             With PlotStructure.Legend.TLab(i)
                 If Not V Then
                     .Show = 0
@@ -185,24 +185,24 @@ Partial Public NotInheritable Class ForestPlotFrm
                     GetPanel6().Enabled = True
                 End If
 
-                If .ShowByGroups = 0 Then GetCheckBox8().Checked = False Else GetCheckBox8().Checked = True
-                If .CustomFont = 0 Then GetCustomFontCheck().Checked = False Else GetCustomFontCheck().Checked = True
-                If .CustomLayout = 0 Then GetCustomLayoutCheck().Checked = False Else GetCustomLayoutCheck().Checked = True
-                If .CustomWidth = 0 Then GetCustomWidthCheck().Checked = False Else GetCustomWidthCheck().Checked = True
-                If .CustomLength = 0 Then GetCustomLengthCheck().Checked = False Else GetCustomLengthCheck().Checked = True
-                If .CustomTitle = 0 Then GetCustomTitleCheck().Checked = False Else GetCustomTitleCheck().Checked = True
+                If .ShowByGroups = 0 Then CheckBox8.Checked = False Else CheckBox8.Checked = True
+                If .CustomFont = 0 Then CustomFontCheck.Checked = False Else CustomFontCheck.Checked = True
+                If .CustomLayout = 0 Then CustomLayoutCheck.Checked = False Else CustomLayoutCheck.Checked = True
+                If .CustomWidth = 0 Then CustomWidthCheck.Checked = False Else CustomWidthCheck.Checked = True
+                If .CustomLength = 0 Then CustomLengthCheck.Checked = False Else CustomLengthCheck.Checked = True
+                If .CustomTitle = 0 Then CustomTitleCheck.Checked = False Else CustomTitleCheck.Checked = True
 
                 ' ShowSymbols and LabelOrder are used directly as item positions, so they must be
                 ' -1 or below the combo's item count.
-                GetComboBox6().SelectedIndex = .ShowSymbols
-                GetComboBox72().SelectedIndex = .LabelOrder
+                ComboBox6.SelectedIndex = .ShowSymbols
+                ComboBox72.SelectedIndex = .LabelOrder
 
                 GetTextBox1().Text = .CombiningText
 
                 GetTrendLineLabelCombo().Text = .TxT.Text
 
-                If .NewColumn = 0 Then GetCheckBox112().Checked = False Else GetCheckBox112().Checked = True
-                If .ShowVertSpace = 0 Then GetCheckBox103().Checked = False Else GetCheckBox103().Checked = True
+                If .NewColumn = 0 Then CheckBox112.Checked = False Else CheckBox112.Checked = True
+                If .ShowVertSpace = 0 Then CheckBox103.Checked = False Else CheckBox103.Checked = True
 
                 GetTextBox2().Text = .Title.Text
                 GetTrendLineLabelCombo().Text = .TxT.Text
@@ -235,15 +235,15 @@ Partial Public NotInheritable Class ForestPlotFrm
                     GetPanel03().Enabled = True
                 End If
 
-                If .CustomFont = 0 Then GetCheckBox042().Checked = False Else GetCheckBox042().Checked = True
-                If .CustomLayout = 0 Then GetCheckBox032().Checked = False Else GetCheckBox032().Checked = True
+                If .CustomFont = 0 Then CheckBox042.Checked = False Else CheckBox042.Checked = True
+                If .CustomLayout = 0 Then CheckBox032.Checked = False Else CheckBox032.Checked = True
 
-                If .CustomTitle = 0 Then GetCheckBox33().Checked = False Else GetCheckBox33().Checked = True
-                If .CustomWidth = 0 Then GetCheckBox022().Checked = False Else GetCheckBox022().Checked = True
-                If .CustomLength = 0 Then GetCheckBox01().Checked = False Else GetCheckBox01().Checked = True
+                If .CustomTitle = 0 Then CheckBox33.Checked = False Else CheckBox33.Checked = True
+                If .CustomWidth = 0 Then CheckBox022.Checked = False Else CheckBox022.Checked = True
+                If .CustomLength = 0 Then CheckBox01.Checked = False Else CheckBox01.Checked = True
 
-                If .NewColumn = 0 Then GetCheckBox28().Checked = False Else GetCheckBox28().Checked = True
-                If .ShowVertSpace = 0 Then GetCheckBox10().Checked = False Else GetCheckBox10().Checked = True
+                If .NewColumn = 0 Then CheckBox28.Checked = False Else CheckBox28.Checked = True
+                If .ShowVertSpace = 0 Then CheckBox10.Checked = False Else CheckBox10.Checked = True
 
                 GetTextBox012().Text = .TxT.Text
                 GetTextBox32().Text = .Title.Text
@@ -273,11 +273,11 @@ Partial Public NotInheritable Class ForestPlotFrm
                     GetPanel114().Enabled = True
                 End If
 
-                If .CustomFont = 0 Then GetCheckBox06().Checked = False Else GetCheckBox06().Checked = True
-                If .CustomLayout = 0 Then GetCheckBox05().Checked = False Else GetCheckBox05().Checked = True
+                If .CustomFont = 0 Then CheckBox06.Checked = False Else CheckBox06.Checked = True
+                If .CustomLayout = 0 Then CheckBox05.Checked = False Else CheckBox05.Checked = True
 
-                If .CustomTitle = 0 Then GetCheckBox38().Checked = False Else GetCheckBox38().Checked = True
-                If .CustomSize = 0 Then GetCheckBox35().Checked = False Else GetCheckBox35().Checked = True
+                If .CustomTitle = 0 Then CheckBox38.Checked = False Else CheckBox38.Checked = True
+                If .CustomSize = 0 Then CheckBox35.Checked = False Else CheckBox35.Checked = True
 
                 GetTextBox02().Text = .TxT.Text
                 GetTextBox37().Text = .Title.Text
@@ -292,8 +292,8 @@ Partial Public NotInheritable Class ForestPlotFrm
                     GetSpinBox33().Value = .SymbolSize
                 End If
 
-                If .NewColumn = 0 Then GetCheckBox29().Checked = False Else GetCheckBox29().Checked = True
-                If .ShowVertSpace = 0 Then GetCheckBox13().Checked = False Else GetCheckBox13().Checked = True
+                If .NewColumn = 0 Then CheckBox29.Checked = False Else CheckBox29.Checked = True
+                If .ShowVertSpace = 0 Then CheckBox13.Checked = False Else CheckBox13.Checked = True
 
                 GetSpinBox12().Value = .VerticalSpace
 
@@ -333,7 +333,7 @@ Partial Public NotInheritable Class ForestPlotFrm
         Dim DoClick As ForestPlotInStructure = CType(e.Argument(1), ForestPlotInStructure)
         Dim PlotWorker As BackgroundWorker = BackgroundWorker01()
         ForestPlotRenderer.DrawForestPlot(DoClick, Plot1, PlotWorker, ForestData, Y2Values)
-        SetBackgroundWorker01(PlotWorker)
+        BackgroundWorker01 = PlotWorker
 
     End Sub
 
@@ -350,7 +350,7 @@ Partial Public NotInheritable Class ForestPlotFrm
                 If WindowState <> FormWindowState.Minimized Then
                     Dim PlotPicture As PictureBox = PictureBox01()
                     ChartHelpers.LoadImageFile(PlotInput.SPL.MetaFileName, PlotPicture)
-                    SetPictureBox01(CType(PlotPicture, PictureBoxNC))
+                    PictureBox01 = CType(PlotPicture, PictureBoxNC)
                 End If
             End If
             ' Counts completed, non-cancelled runs.

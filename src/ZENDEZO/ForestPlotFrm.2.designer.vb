@@ -39,6 +39,5 @@ Partial Class ForestPlotFrm
     Friend WithEvents _tsmMenu11 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _spinLegendMarginLeft As RenlevoControls.SpinBoxNC
     Friend WithEvents _label167 As RenlevoControls.LabelNC
-    Friend WithEvents _spinNumGrp1s As RenlevoControls.SpinBoxNC
 End Class
 End Namespace

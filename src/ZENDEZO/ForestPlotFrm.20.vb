@@ -18,55 +18,55 @@ Partial Public Class ForestPlotFrm
         ' Each control follows the same sequence: read it through its getter, pass it to a Bind
         ' helper, then store it back through a setter. The CType casts throw InvalidCastException
         ' if the getter returns a control of another type.
-        Dim chk As CheckBox = GetLabelCheckBox()
+        Dim chk As CheckBox = LabelCheckBox
         Dim ctl As Control = GetSaveSplitButton()
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.ShowAverageSymbol)
-        Call SetSaveSplitButton(CType(ctl, SplitButton))
-        Call SetLabelCheckBox(CType(chk, CheckBoxNC))
-        chk = GetBorderCheckBox()
+        SaveSplitButton = CType(ctl, SplitButton)
+        LabelCheckBox = CType(chk, CheckBoxNC)
+        chk = BorderCheckBox
         ctl = GetPrintPreviewSplitButton()
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.ShowAverageLine)
-        Call SetPrintPreviewSplitButton(CType(ctl, SplitButton))
-        Call SetBorderCheckBox(CType(chk, CheckBoxNC))
+        PrintPreviewSplitButton = CType(ctl, SplitButton)
+        BorderCheckBox = CType(chk, CheckBoxNC)
         ' The save split button is fetched again here. It was already passed above as the enable
         ' target, and this second bind gives it the average symbol.
         Dim splitBtn As SplitButton = GetSaveSplitButton()
         Call BindSymbolButton(splitBtn, PlotStructure.AverageSymbol)
-        Call SetSaveSplitButton(splitBtn)
+        SaveSplitButton = splitBtn
         ' Like the save button, the print preview split button is bound twice: first as the enable
         ' target for the average line, then to the line settings.
         splitBtn = GetPrintPreviewSplitButton()
         Call BindLineGroupButtons(splitBtn, PlotStructure.AverageLine)
-        Call SetPrintPreviewSplitButton(splitBtn)
-        chk = GetCheckBox3()
-        ctl = GetPanel1()
+        PrintPreviewSplitButton = splitBtn
+        chk = checkBox3
+        ctl = panel1
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.ShowOrdered)
-        Call SetPanel15(CType(ctl, PanelNC))
-        Call SetCheckBox3(CType(chk, CheckBoxNC))
-        chk = GetCheckBox42()
+        panel1 = CType(ctl, PanelNC)
+        checkBox3 = CType(chk, CheckBoxNC)
+        chk = CheckBox42
         Call BindCheckBox(chk, PlotStructure.ShowOrderByGroups)
-        Call SetCheckBox43(CType(chk, CheckBoxNC))
-        chk = GetCheckBox5()
-        ctl = GetPanel2()
+        CheckBox42 = CType(chk, CheckBoxNC)
+        chk = checkBox5
+        ctl = _panel2
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.ShowSymbolsProportional)
-        Call SetPanel22(CType(ctl, PanelNC))
-        Call SetCheckBox5(CType(chk, CheckBoxNC))
-        Dim cbo As ComboBoxNC = GetComboBox12()
+        _panel2 = CType(ctl, PanelNC)
+        checkBox5 = CType(chk, CheckBoxNC)
+        Dim cbo As ComboBoxNC = ComboBox12
         Call BindComboBoxText(cbo, StringTable.ReadString(182939), CStr(PlotStructure.SizePercentMin))
-        Call SetComboBox1(cbo)
-        cbo = GetComboBox2()
+        ComboBox12 = cbo
+        cbo = ComboBox2
         Call BindComboBoxText(cbo, StringTable.ReadString(182980), CStr(PlotStructure.SizePercentMax))
-        Call SetComboBox2(cbo)
-        cbo = GetComboBox32()
+        ComboBox2 = cbo
+        cbo = ComboBox32
         Call BindComboBoxText(cbo, StringTable.ReadString(183027), PlotStructure.AverageLabel)
-        Call SetComboBox3(cbo)
-        chk = GetCheckBox72()
-        ctl = GetAxisPanel2()
+        ComboBox32 = cbo
+        chk = CheckBox72
+        ctl = AxisPanel2
         ' BarExtendLine.Active is used twice. Here it is bound as a check-box state, and the
         ' Select below uses it to choose a radio. Only 0 and 1 select a radio.
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.BarExtendLine.Active)
-        Call SetAxisPanel2(CType(ctl, PanelNC))
-        Call SetCheckBox72(CType(chk, CheckBoxNC))
+        AxisPanel2 = CType(ctl, PanelNC)
+        CheckBox72 = CType(chk, CheckBoxNC)
 
         ' Zero or a negative gap leaves the spin box at whatever value it already holds. A stored
         ' zero is therefore never written to the control.
@@ -74,7 +74,7 @@ Partial Public Class ForestPlotFrm
             GetSpinBox1().Value = PlotStructure.GapSubgroup
         End If
         If PlotStructure.GapGroup > 0 Then
-            GetSpinBox2().Value = PlotStructure.GapGroup
+            SpinBox2.Value = PlotStructure.GapGroup
         End If
 
         ' These radio assignments run before the handler block below. On the first load they
@@ -84,9 +84,9 @@ Partial Public Class ForestPlotFrm
             ' A Bar value checks LogRadioButton and a Dot value checks LinearRadioButton. Any
             ' other value checks neither radio.
             Case Enums._BarOrDot.Bar
-                GetLogRadioButton().Checked = True
+                LogRadioButton.Checked = True
             Case Enums._BarOrDot.Dot
-                GetLinearRadioButton().Checked = True
+                LinearRadioButton.Checked = True
         End Select
 
         ' This runs after the bar/dot radio is set, so any radio state it reads already reflects
@@ -96,15 +96,15 @@ Partial Public Class ForestPlotFrm
         ' An Active value of 0 checks RadioButton2 and 1 checks RadioButton1. Any other value
         ' checks neither radio.
         Select Case PlotStructure.BarExtendLine.Active
-            Case 0 : GetRadioButton2().Checked = True
-            Case 1 : GetRadioButton1().Checked = True
+            Case 0 : RadioButton2.Checked = True
+            Case 1 : RadioButton1.Checked = True
         End Select
 
         ' An Orientation of 1 checks LinearRadioButton2 and 0 checks LogRadioButton2. Any other
         ' value leaves both radios unchanged.
         Select Case PlotStructure.PD.Orientation
-            Case 1 : GetLinearRadioButton2().Checked = True
-            Case 0 : GetLogRadioButton2().Checked = True
+            Case 1 : LinearRadioButton2.Checked = True
+            Case 0 : LogRadioButton2.Checked = True
         End Select
 
         Call ForestPlotRenderer.SetForestPlotLabelLayout(PlotStructure)
@@ -114,12 +114,12 @@ Partial Public Class ForestPlotFrm
         ' finds the flag False, every handler below is attached a second time and then runs once
         ' per attachment.
         If Not _isInitialized2 Then
-            AddHandler GetLogRadioButton().CheckedChanged, AddressOf PlotOptionChanged
-            AddHandler GetLinearRadioButton().CheckedChanged, AddressOf PlotOptionChanged
-            AddHandler GetRadioButton2().CheckedChanged, AddressOf PlotOptionChanged
-            AddHandler GetRadioButton1().CheckedChanged, AddressOf PlotOptionChanged
-            AddHandler GetLinearRadioButton2().CheckedChanged, AddressOf PlotOptionChanged
-            AddHandler GetLogRadioButton2().CheckedChanged, AddressOf PlotOptionChanged
+            AddHandler LogRadioButton.CheckedChanged, AddressOf PlotOptionChanged
+            AddHandler LinearRadioButton.CheckedChanged, AddressOf PlotOptionChanged
+            AddHandler RadioButton2.CheckedChanged, AddressOf PlotOptionChanged
+            AddHandler RadioButton1.CheckedChanged, AddressOf PlotOptionChanged
+            AddHandler LinearRadioButton2.CheckedChanged, AddressOf PlotOptionChanged
+            AddHandler LogRadioButton2.CheckedChanged, AddressOf PlotOptionChanged
             AddHandler GetCheckedListBox21().SelectedIndexChanged, AddressOf OnExtraSymbolSelectionChanged
             AddHandler GetCheckedListBox22().SelectedIndexChanged, AddressOf OnCommentSelectionChanged
             AddHandler GetCheckedListBox20().SelectedIndexChanged, AddressOf OnLineSelectionChanged
@@ -136,23 +136,23 @@ Partial Public Class ForestPlotFrm
             AddHandler GetCheckedListBox22().ItemCheck, AddressOf HandleItemCheck
             ' One click handler serves six buttons. It receives the clicked button as sender,
             ' which is the only thing that tells the cases apart.
-            AddHandler GetForestButtonTwo().Click, AddressOf ChartOptionClick
-            AddHandler GetButtonSlot9().Click, AddressOf ChartOptionClick
-            AddHandler GetButton032().Click, AddressOf ChartOptionClick
-            AddHandler GetButtonSlot10().Click, AddressOf ChartOptionClick
-            AddHandler GetButton01().Click, AddressOf ChartOptionClick
-            AddHandler GetButtonSlot11().Click, AddressOf ChartOptionClick
+            AddHandler ForestButtonTwo.Click, AddressOf ChartOptionClick
+            AddHandler ButtonSlot9.Click, AddressOf ChartOptionClick
+            AddHandler Button032.Click, AddressOf ChartOptionClick
+            AddHandler ButtonSlot10.Click, AddressOf ChartOptionClick
+            AddHandler Button01.Click, AddressOf ChartOptionClick
+            AddHandler ButtonSlot11.Click, AddressOf ChartOptionClick
             ' Both gap spin boxes share one handler. It is attached after their values were set
             ' above, so loading the gaps on the first call does not raise GapValueChanged.
-            AddHandler GetSpinBox2().ValueChanged, AddressOf GapValueChanged
+            AddHandler SpinBox2.ValueChanged, AddressOf GapValueChanged
             AddHandler GetSpinBox1().ValueChanged, AddressOf GapValueChanged
         End If
 
-        chk = GetCheckBox62()
-        ctl = GetPanel093()
+        chk = CheckBox62
+        ctl = Panel093
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Labs.Title1(2).Active)
-        Call SetPanel09(CType(ctl, PanelNC))
-        Call SetCheckBox6(CType(chk, CheckBoxNC))
+        Panel093 = CType(ctl, PanelNC)
+        CheckBox62 = CType(chk, CheckBoxNC)
         ' Only a NumFactors of exactly 1 takes this branch. Any other value, including 0, uses the
         ' second pair of group and subgroup lists.
         If PlotStructure.NumFactors = 1 Then
@@ -168,199 +168,199 @@ Partial Public Class ForestPlotFrm
 
         ' Titles are loaded in index order 2, 3, 0, 1. Each check box is bound before its text
         ' combo.
-        cbo = GetComboBox7()
+        cbo = ComboBox7
         Call BindComboBoxText(cbo, groupsItems, PlotStructure.Labs.Title1(2).Text)
-        Call SetComboBox7(cbo)
-        chk = GetCheckBox73()
-        ctl = GetPanel082()
+        ComboBox7 = cbo
+        chk = CheckBox73
+        ctl = Panel082
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Labs.Title2(2).Active)
-        Call SetPanel084(CType(ctl, PanelNC))
-        Call SetCheckBox73(CType(chk, CheckBoxNC))
-        cbo = GetComboBox62()
+        Panel082 = CType(ctl, PanelNC)
+        CheckBox73 = CType(chk, CheckBoxNC)
+        cbo = ComboBox62
         Call BindComboBoxText(cbo, subgroupsItems, PlotStructure.Labs.Title2(2).Text)
-        Call SetComboBox6(cbo)
+        ComboBox62 = cbo
 
-        chk = GetCheckBox9()
-        ctl = GetPanel073()
+        chk = CheckBox9
+        ctl = Panel073
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Labs.Title1(3).Active)
-        Call SetPanel073(CType(ctl, PanelNC))
-        Call SetCheckBox92(CType(chk, CheckBoxNC))
-        cbo = GetComboBox5()
+        Panel073 = CType(ctl, PanelNC)
+        CheckBox9 = CType(chk, CheckBoxNC)
+        cbo = ComboBox5
         Call BindComboBoxText(cbo, statisticsItems, PlotStructure.Labs.Title1(3).Text)
-        Call SetComboBox5(cbo)
-        chk = GetCheckBox82()
-        ctl = GetPanel062()
+        ComboBox5 = cbo
+        chk = CheckBox82
+        ctl = Panel062
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Labs.Title2(3).Active)
-        Call SetPanel06(CType(ctl, PanelNC))
-        Call SetCheckBox8(CType(chk, CheckBoxNC))
-        cbo = GetComboBox42()
+        Panel062 = CType(ctl, PanelNC)
+        CheckBox82 = CType(chk, CheckBoxNC)
+        cbo = ComboBox42
         Call BindComboBoxText(cbo, statisticsItems, PlotStructure.Labs.Title2(3).Text)
-        Call SetComboBox4(cbo)
+        ComboBox42 = cbo
 
-        chk = GetCheckBox033()
-        ctl = GetPanel05()
+        chk = CheckBox033
+        ctl = Panel05
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Labs.Title1(0).Active)
-        Call SetPanel053(CType(ctl, PanelNC))
-        Call SetCheckBox034(CType(chk, CheckBoxNC))
-        cbo = GetComboBox04()
+        Panel05 = CType(ctl, PanelNC)
+        CheckBox033 = CType(chk, CheckBoxNC)
+        cbo = ComboBox04
         Call BindComboBoxText(cbo, groupsItems, PlotStructure.Labs.Title1(0).Text)
-        Call SetComboBox042(cbo)
-        chk = GetCheckBox04()
-        ctl = GetPanel04()
+        ComboBox04 = cbo
+        chk = CheckBox04
+        ctl = Panel04
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Labs.Title2(0).Active)
-        Call SetPanel043(CType(ctl, PanelNC))
-        Call SetCheckBox04(CType(chk, CheckBoxNC))
-        cbo = GetComboBox03()
+        Panel04 = CType(ctl, PanelNC)
+        CheckBox04 = CType(chk, CheckBoxNC)
+        cbo = ComboBox03
         Call BindComboBoxText(cbo, subgroupsItems, PlotStructure.Labs.Title2(0).Text)
-        Call SetComboBox032(cbo)
+        ComboBox03 = cbo
 
-        chk = GetCheckBox012()
-        ctl = GetPanel115()
+        chk = CheckBox012
+        ctl = Panel115
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Labs.Title1(1).Active)
-        Call SetPanel115(CType(ctl, PanelNC))
-        Call SetCheckBox014(CType(chk, CheckBoxNC))
-        cbo = GetComboBox02()
+        Panel115 = CType(ctl, PanelNC)
+        CheckBox012 = CType(chk, CheckBoxNC)
+        cbo = ComboBox02
         Call BindComboBoxText(cbo, statisticsItems, PlotStructure.Labs.Title1(1).Text)
-        Call SetComboBox024(cbo)
-        chk = GetCheckBox02()
-        ctl = GetPanel102()
+        ComboBox02 = cbo
+        chk = CheckBox02
+        ctl = Panel102
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Labs.Title2(1).Active)
-        Call SetPanel103(CType(ctl, PanelNC))
-        Call SetCheckBox024(CType(chk, CheckBoxNC))
-        cbo = GetComboBox013()
+        Panel102 = CType(ctl, PanelNC)
+        CheckBox02 = CType(chk, CheckBoxNC)
+        cbo = ComboBox013
         Call BindComboBoxText(cbo, statisticsItems, PlotStructure.Labs.Title2(1).Text)
-        Call SetComboBox013(cbo)
+        ComboBox013 = cbo
 
         ' These buttons are bound with no PlotStructure value, so they carry no stored setting to
         ' load.
-        Dim btn As Button = GetButton4()
+        Dim btn As Button = Button4
         Call BindButton(btn)
-        Call SetButton4(CType(btn, ButtonNC))
-        btn = GetButton6()
+        Button4 = CType(btn, ButtonNC)
+        btn = Button6
         Call BindButton(btn)
-        Call SetButton6(CType(btn, ButtonNC))
-        btn = GetButton7()
+        Button6 = CType(btn, ButtonNC)
+        btn = Button7
         Call BindButton(btn)
-        Call SetButton7(CType(btn, ButtonNC))
-        btn = GetButton5()
+        Button7 = CType(btn, ButtonNC)
+        btn = Button5
         Call BindButton(btn)
-        Call SetButton5(CType(btn, ButtonNC))
-        btn = GetButtonControl04()
+        Button5 = CType(btn, ButtonNC)
+        btn = ButtonControl04
         Call BindButton(btn)
-        Call SetButtonControl04(CType(btn, ButtonNC))
-        btn = GetButtonControl06()
+        ButtonControl04 = CType(btn, ButtonNC)
+        btn = ButtonControl06
         Call BindButton(btn)
-        Call SetButtonControl06(CType(btn, ButtonNC))
-        btn = GetButtonControl05()
+        ButtonControl06 = CType(btn, ButtonNC)
+        btn = ButtonControl05
         Call BindButton(btn)
-        Call SetButtonControl05(CType(btn, ButtonNC))
-        btn = GetButtonControl03()
+        ButtonControl05 = CType(btn, ButtonNC)
+        btn = ButtonControl03
         Call BindButton(btn)
-        Call SetButtonControl03(CType(btn, ButtonNC))
-        btn = GetButton122()
+        ButtonControl03 = CType(btn, ButtonNC)
+        btn = Button122
         Call BindButton(btn)
-        Call SetButton122(CType(btn, ButtonNC))
-        btn = GetButton102()
+        Button122 = CType(btn, ButtonNC)
+        btn = Button102
         Call BindButton(btn)
-        Call SetButton102(CType(btn, ButtonNC))
-        btn = GetButton08()
+        Button102 = CType(btn, ButtonNC)
+        btn = Button08
         Call BindButton(btn)
-        Call SetButton08(CType(btn, ButtonNC))
-        btn = GetButton06()
+        Button08 = CType(btn, ButtonNC)
+        btn = Button06
         Call BindButton(btn)
-        Call SetButton062(CType(btn, ButtonNC))
-        btn = GetButton112()
+        Button06 = CType(btn, ButtonNC)
+        btn = Button112
         Call BindButton(btn)
-        Call SetButton11(CType(btn, ButtonNC))
-        btn = GetButton09()
+        Button112 = CType(btn, ButtonNC)
+        btn = Button09
         Call BindButton(btn)
-        Call SetButton09(CType(btn, ButtonNC))
-        btn = GetButton073()
+        Button09 = CType(btn, ButtonNC)
+        btn = Button073
         Call BindButton(btn)
-        Call SetButton073(CType(btn, ButtonNC))
-        btn = GetButton05()
+        Button073 = CType(btn, ButtonNC)
+        btn = Button05
         Call BindButton(btn)
-        Call SetButton05(CType(btn, ButtonNC))
+        Button05 = CType(btn, ButtonNC)
 
-        chk = GetCheckBox19()
-        ctl = GetPanel3()
+        chk = CheckBox19
+        ctl = panel3
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Axis(0).Label.Active)
-        Call SetPanel32(CType(ctl, PanelNC))
-        Call SetCheckBox19(CType(chk, CheckBoxNC))
-        chk = GetCheckBox18()
-        ctl = GetPanelControl06()
+        panel3 = CType(ctl, PanelNC)
+        CheckBox19 = CType(chk, CheckBoxNC)
+        chk = CheckBox18
+        ctl = PanelControl06
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Axis(1).Label.Active)
-        Call SetPanelControl06(CType(ctl, PanelNC))
-        Call SetCheckBox18(CType(chk, CheckBoxNC))
-        chk = GetCheckBoxControl13()
-        ctl = GetPanelControl03()
+        PanelControl06 = CType(ctl, PanelNC)
+        CheckBox18 = CType(chk, CheckBoxNC)
+        chk = CheckBoxControl13
+        ctl = PanelControl03
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Axis(2).Label.Active)
-        Call SetPanelControl03(CType(ctl, PanelNC))
-        Call SetCheckBoxControl13(CType(chk, CheckBoxNC))
-        chk = GetCheckBox17()
-        ctl = GetPanelControl05()
+        PanelControl03 = CType(ctl, PanelNC)
+        CheckBoxControl13 = CType(chk, CheckBoxNC)
+        chk = CheckBox17
+        ctl = PanelControl05
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Axis(3).Label.Active)
-        Call SetPanelControl05(CType(ctl, PanelNC))
-        Call SetCheckBox17(CType(chk, CheckBoxNC))
+        PanelControl05 = CType(ctl, PanelNC)
+        CheckBox17 = CType(chk, CheckBoxNC)
         ' Axes 0 and 1 take labelItems1, and axes 2 and 3 take labelItems2.
         labelItems2 = StringTable.ReadString(163444)
         labelItems1 = StringTable.ReadString(116651)
 
-        cbo = GetComboBox8()
+        cbo = ComboBox8
         Call BindComboBoxText(cbo, labelItems1, PlotStructure.Axis(0).Label.Text)
-        Call SetComboBox8(cbo)
-        cbo = GetComboBoxControl02()
+        ComboBox8 = cbo
+        cbo = ComboBoxControl02
         Call BindComboBoxText(cbo, labelItems1, PlotStructure.Axis(1).Label.Text)
-        Call SetComboBoxControl02(cbo)
-        cbo = GetComboBox9()
+        ComboBoxControl02 = cbo
+        cbo = ComboBox9
         Call BindComboBoxText(cbo, labelItems2, PlotStructure.Axis(2).Label.Text)
-        Call SetComboBox9(cbo)
-        cbo = GetComboBoxControl01()
+        ComboBox9 = cbo
+        cbo = ComboBoxControl01
         Call BindComboBoxText(cbo, labelItems2, PlotStructure.Axis(3).Label.Text)
-        Call SetComboBoxControl01(cbo)
+        ComboBoxControl01 = cbo
 
-        btn = GetButton8()
+        btn = Button8
         Call BindButton(btn)
-        Call SetButton8(CType(btn, ButtonNC))
-        btn = GetButtonControl02()
+        Button8 = CType(btn, ButtonNC)
+        btn = ButtonControl02
         Call BindButton(btn)
-        Call SetButtonControl02(CType(btn, ButtonNC))
-        btn = GetButtonControl07()
+        ButtonControl02 = CType(btn, ButtonNC)
+        btn = ButtonControl07
         Call BindButton(btn)
-        Call SetButtonControl07(CType(btn, ButtonNC))
-        btn = GetButtonControl13()
+        ButtonControl07 = CType(btn, ButtonNC)
+        btn = ButtonControl13
         Call BindButton(btn)
-        Call SetButtonControl13(CType(btn, ButtonNC))
-        btn = GetButtonControl12()
+        ButtonControl13 = CType(btn, ButtonNC)
+        btn = ButtonControl12
         Call BindButton(btn)
-        Call SetButtonControl12(CType(btn, ButtonNC))
-        btn = GetButtonControl14()
+        ButtonControl12 = CType(btn, ButtonNC)
+        btn = ButtonControl14
         Call BindButton(btn)
-        Call SetButtonControl14(CType(btn, ButtonNC))
-        btn = GetApplyButton()
+        ButtonControl14 = CType(btn, ButtonNC)
+        btn = ApplyButton
         Call BindButton(btn)
-        Call SetApplyButton(CType(btn, ButtonNC))
-        btn = GetButton9()
+        ApplyButton = CType(btn, ButtonNC)
+        btn = Button9
         Call BindButton(btn)
-        Call SetButton9(CType(btn, ButtonNC))
-        btn = GetButtonControl01()
+        Button9 = CType(btn, ButtonNC)
+        btn = ButtonControl01
         Call BindButton(btn)
-        Call SetButtonControl01(CType(btn, ButtonNC))
-        btn = GetButtonControl16()
+        ButtonControl01 = CType(btn, ButtonNC)
+        btn = ButtonControl16
         Call BindButton(btn)
-        Call SetButtonControl16(CType(btn, ButtonNC))
-        btn = GetButtonControl11()
+        ButtonControl16 = CType(btn, ButtonNC)
+        btn = ButtonControl11
         Call BindButton(btn)
-        Call SetButtonControl11(CType(btn, ButtonNC))
-        btn = GetButtonControl10()
+        ButtonControl11 = CType(btn, ButtonNC)
+        btn = ButtonControl10
         Call BindButton(btn)
-        Call SetButtonControl10(CType(btn, ButtonNC))
-        btn = GetButtonControl08()
+        ButtonControl10 = CType(btn, ButtonNC)
+        btn = ButtonControl08
         Call BindButton(btn)
-        Call SetButtonControl08(CType(btn, ButtonNC))
-        btn = GetButton02()
+        ButtonControl08 = CType(btn, ButtonNC)
+        btn = Button02
         Call BindButton(btn)
-        Call SetButton02(CType(btn, ButtonNC))
+        Button02 = CType(btn, ButtonNC)
         ' The comment list is filled before the editors below are bound to Comments(1).
         Call FillCommentList(0)
 
@@ -371,22 +371,22 @@ Partial Public Class ForestPlotFrm
         With PlotStructure.Labs.Comments(1)
             txt = GetTextBox01()
             Call BindTextBox(0, txt, .Text)
-            Call SetTextBox012(txt)
+            TextBox01 = txt
             txt = GetTextBox03()
             Call BindTextBox(0, txt, .LocationV(.LayType))
-            Call SetTextBox03(txt)
+            TextBox03 = txt
             txt = GetTextBox022()
             Call BindTextBox(0, txt, .LocationH(.LayType))
-            Call SetTextBox02(txt)
+            TextBox022 = txt
             spin = GetSpinBox01()
             Call BindSpinBox(spin, .Rotation(.LayType))
-            Call SetSpinBox013(spin)
+            SpinBox01 = spin
             spin = GetSpinBox022()
             Call BindSpinBox(spin, .ShiftV(.LayType))
-            Call SetSpinBox02(spin)
+            SpinBox022 = spin
             spin = GetSpinBox03()
             Call BindSpinBox(spin, .ShiftH(.LayType))
-            Call SetSpinBox032(spin)
+            SpinBox03 = spin
         End With
 
         ' The scale, log-base and log-format lists are read once and used only for axis 0.
@@ -398,378 +398,378 @@ Partial Public Class ForestPlotFrm
         ' and Scale 2 selects item 1. LogFormat and LogBaseId below are used directly as
         ' zero-based indices.
         Call BindComboBoxIndex(cbo, scaleItems, PlotStructure.Axis(0).Scale - 1)
-        Call SetComboBoxSlot1(cbo)
-        cbo = GetComboBoxSlot3()
+        ComboBoxSlot1 = cbo
+        cbo = ComboBoxSlot3
         Call BindComboBoxIndex(cbo, logFormatItems, PlotStructure.Axis(0).LogFormat)
-        Call SetComboBoxSlot3(cbo)
-        cbo = GetComboBoxSlot2()
+        ComboBoxSlot3 = cbo
+        cbo = ComboBoxSlot2
         Call BindComboBoxIndex(cbo, logBaseItems, PlotStructure.Axis(0).LogBaseId)
-        Call SetComboBoxSlot2(cbo)
+        ComboBoxSlot2 = cbo
 
         ' minItems and maxItems are each loaded twice. The hold combos here use the first pair of
         ' lists, and the line-string combos from the reassignment below use the second. Moving a
         ' bind across a reassignment changes which list that combo gets.
         minItems = StringTable.ReadString(59688)
-        cbo = GetComboBox52()
+        cbo = ComboBox52
         Call BindComboBoxText(cbo, minItems, PlotStructure.Axis(3).Ref.MinHold)
-        Call SetComboBox52(cbo)
-        cbo = GetComboBoxSlot5()
+        ComboBox52 = cbo
+        cbo = ComboBoxSlot5
         Call BindComboBoxText(cbo, minItems, PlotStructure.Axis(0).Ref.MinHold)
-        Call SetComboBoxSlot5(cbo)
+        ComboBoxSlot5 = cbo
         maxItems = StringTable.ReadString(59763)
-        cbo = GetComboBox4()
+        cbo = ComboBox4
         Call BindComboBoxText(cbo, maxItems, PlotStructure.Axis(3).Ref.MaxHold)
-        Call SetComboBox42(cbo)
-        cbo = GetComboBoxSlot4()
+        ComboBox4 = cbo
+        cbo = ComboBoxSlot4
         Call BindComboBoxText(cbo, maxItems, PlotStructure.Axis(0).Ref.MaxHold)
-        Call SetComboBoxSlot4(cbo)
+        ComboBoxSlot4 = cbo
         ' From here on, minItems holds a different list than the one used for the hold combos
         ' above.
         minItems = StringTable.ReadString(59840)
-        cbo = GetComboBoxSlot7()
+        cbo = ComboBoxSlot7
         Call BindComboBoxText(cbo, minItems, PlotStructure.Axis(3).Ref.MinLineStr)
-        Call SetComboBoxSlot7(cbo)
+        ComboBoxSlot7 = cbo
         cbo = ComboBox01()
         Call BindComboBoxText(cbo, minItems, PlotStructure.Axis(0).Ref.MinLineStr)
-        Call SetComboBox02(cbo)
+        ComboBox02 = cbo
         maxItems = StringTable.ReadString(59925)
-        cbo = GetComboBoxSlot6()
+        cbo = ComboBoxSlot6
         Call BindComboBoxText(cbo, maxItems, PlotStructure.Axis(3).Ref.MaxLineStr)
-        Call SetComboBoxSlot6(cbo)
-        cbo = GetComboBoxSlot8()
+        ComboBoxSlot6 = cbo
+        cbo = ComboBoxSlot8
         Call BindComboBoxText(cbo, maxItems, PlotStructure.Axis(0).Ref.MaxLineStr)
-        Call SetComboBox012(cbo)
+        ComboBoxSlot8 = cbo
 
         ' All four axes share one crosses list. Note that ComboBox05 maps to axis 3 and ComboBox04
         ' to axis 2.
         crossesItems = StringTable.ReadString(60012)
         cbo = ComboBox02()
         Call BindComboBoxText(cbo, crossesItems, PlotStructure.Axis(0).CrossesAxis)
-        Call SetComboBox03(cbo)
+        ComboBox03 = cbo
         cbo = ComboBox03()
         Call BindComboBoxText(cbo, crossesItems, PlotStructure.Axis(1).CrossesAxis)
-        Call SetComboBox04(cbo)
+        ComboBox04 = cbo
         cbo = ComboBox05()
         Call BindComboBoxText(cbo, crossesItems, PlotStructure.Axis(3).CrossesAxis)
-        Call SetComboBox06(cbo)
+        ComboBox06 = cbo
         cbo = ComboBox04()
         Call BindComboBoxText(cbo, crossesItems, PlotStructure.Axis(2).CrossesAxis)
-        Call SetComboBox05(cbo)
+        ComboBox05 = cbo
 
         ' The grid-line text combos are bound before BuildExtraLines receives the same four
         ' grid-line entries below.
         gridTextItems = StringTable.ReadString(60067)
         cbo = ComboBox09()
         Call BindComboBoxText(cbo, gridTextItems, PlotStructure.GridLine1(0).Txt)
-        Call SetComboBox10(cbo)
+        ComboBox10 = cbo
         cbo = ComboBox06()
         Call BindComboBoxText(cbo, gridTextItems, PlotStructure.GridLine2(0).Txt)
-        Call SetComboBox07(cbo)
+        ComboBox07 = cbo
         cbo = ComboBox08()
         Call BindComboBoxText(cbo, gridTextItems, PlotStructure.GridLine1(1).Txt)
-        Call SetComboBox09(cbo)
+        ComboBox09 = cbo
         cbo = ComboBox07()
         Call BindComboBoxText(cbo, gridTextItems, PlotStructure.GridLine2(1).Txt)
-        Call SetComboBox08(cbo)
-        cbo = GetSortComboBox()
+        ComboBox08 = cbo
+        cbo = SortComboBox
         Call BindComboBoxText(cbo, StringTable.ReadString(79721), PlotStructure.BarExtendLine.Txt)
-        Call SetSortComboBox(cbo)
+        SortComboBox = cbo
         ' Extra lines are built from the count, the line array, the end flags and both grid-line
         ' pairs. RebuildVerticalLabels follows so that the labels are rebuilt after the lines.
         Call PlotFormFactory.BuildExtraLines(PlotStructure.NumExtraLines, PlotStructure.ExtraLines, PlotStructure.ExtraLineAddEnds, PlotStructure.GridLine1(0), PlotStructure.GridLine2(0), PlotStructure.GridLine1(1), PlotStructure.GridLine2(1))
         Call RebuildVerticalLabels()
 
-        chk = GetCheckBox21()
-        ctl = GetPanel4()
+        chk = CheckBox21
+        ctl = _panel4
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Axis(0).Line.Active)
-        Call SetPanel42(CType(ctl, PanelNC))
-        Call SetCheckBox21(CType(chk, CheckBoxNC))
-        chk = GetCheckBox20()
-        ctl = GetPanelControl07()
+        _panel4 = CType(ctl, PanelNC)
+        CheckBox21 = CType(chk, CheckBoxNC)
+        chk = CheckBox20
+        ctl = PanelControl07
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Axis(1).Line.Active)
-        Call SetPanelControl07(CType(ctl, PanelNC))
-        Call SetCheckBox20(CType(chk, CheckBoxNC))
-        chk = GetCheckBoxControl08()
-        ctl = GetPanelNc3()
+        PanelControl07 = CType(ctl, PanelNC)
+        CheckBox20 = CType(chk, CheckBoxNC)
+        chk = CheckBoxControl08
+        ctl = PanelNc3
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Axis(2).Line.Active)
-        Call SetPanelNc3(CType(ctl, PanelNC))
-        Call SetCheckBoxControl08(CType(chk, CheckBoxNC))
-        chk = GetCheckBoxControl07()
-        ctl = GetPanelNc2()
+        PanelNc3 = CType(ctl, PanelNC)
+        CheckBoxControl08 = CType(chk, CheckBoxNC)
+        chk = CheckBoxControl07
+        ctl = PanelNc2
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Axis(3).Line.Active)
-        Call SetPanelNc2(CType(ctl, PanelNC))
-        Call SetCheckBoxControl07(CType(chk, CheckBoxNC))
+        PanelNc2 = CType(ctl, PanelNC)
+        CheckBoxControl07 = CType(chk, CheckBoxNC)
         splitBtn = GetSplitButton01()
         Call BindLineGroupButtons(splitBtn, PlotStructure.Axis(0).Line)
-        Call SetSplitButton012(splitBtn)
+        SplitButton01 = splitBtn
         splitBtn = GetSplitButton10()
         Call BindLineGroupButtons(splitBtn, PlotStructure.Axis(1).Line)
-        Call SetSplitButton10(splitBtn)
+        SplitButton10 = splitBtn
         splitBtn = GetSplitButton11()
         Call BindLineGroupButtons(splitBtn, PlotStructure.Axis(2).Line)
-        Call SetSplitButton11(splitBtn)
+        SplitButton11 = splitBtn
         splitBtn = GetSplitButton02()
         Call BindLineGroupButtons(splitBtn, PlotStructure.Axis(3).Line)
-        Call SetSplitButton02(splitBtn)
-        btn = GetButtonSlot3()
+        SplitButton02 = splitBtn
+        btn = ButtonSlot3
         Call BindButton(btn)
-        Call SetButtonSlot3(CType(btn, ButtonNC))
-        btn = GetButtonSlot2()
+        ButtonSlot3 = CType(btn, ButtonNC)
+        btn = ButtonSlot2
         Call BindButton(btn)
-        Call SetButtonSlot2(CType(btn, ButtonNC))
+        ButtonSlot2 = CType(btn, ButtonNC)
 
-        chk = GetCheckBoxControl06()
-        ctl = GetPanelControl01()
+        chk = CheckBoxControl06
+        ctl = PanelControl01
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Axis(0).Ref.Active)
-        Call SetPanelControl01(CType(ctl, PanelNC))
-        Call SetCheckBoxControl06(CType(chk, CheckBoxNC))
-        chk = GetCheckBoxControl05()
-        ctl = GetPanelControl08()
+        PanelControl01 = CType(ctl, PanelNC)
+        CheckBoxControl06 = CType(chk, CheckBoxNC)
+        chk = CheckBoxControl05
+        ctl = PanelControl08
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Axis(1).Ref.Active)
-        Call SetPanelControl08(CType(ctl, PanelNC))
-        Call SetCheckBoxControl05(CType(chk, CheckBoxNC))
-        chk = GetCheckBoxControl10()
-        ctl = GetPanelControl09()
+        PanelControl08 = CType(ctl, PanelNC)
+        CheckBoxControl05 = CType(chk, CheckBoxNC)
+        chk = CheckBoxControl10
+        ctl = PanelControl09
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Axis(2).Ref.Active)
-        Call SetPanelControl09(CType(ctl, PanelNC))
-        Call SetCheckBoxControl10(CType(chk, CheckBoxNC))
-        chk = GetCheckBoxControl09()
-        ctl = GetPanelControl02()
+        PanelControl09 = CType(ctl, PanelNC)
+        CheckBoxControl10 = CType(chk, CheckBoxNC)
+        chk = CheckBoxControl09
+        ctl = PanelControl02
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Axis(3).Ref.Active)
-        Call SetPanelControl02(CType(ctl, PanelNC))
-        Call SetCheckBoxControl09(CType(chk, CheckBoxNC))
+        PanelControl02 = CType(ctl, PanelNC)
+        CheckBoxControl09 = CType(chk, CheckBoxNC)
 
-        btn = GetButton13()
+        btn = Button13
         Call BindButton(btn)
-        Call SetButton132(CType(btn, ButtonNC))
-        btn = GetButtonControl15()
+        Button13 = CType(btn, ButtonNC)
+        btn = ButtonControl15
         Call BindButton(btn)
-        Call SetButtonControl15(CType(btn, ButtonNC))
-        btn = GetButtonControl17()
+        ButtonControl15 = CType(btn, ButtonNC)
+        btn = ButtonControl17
         Call BindButton(btn)
-        Call SetButton01(CType(btn, ButtonNC))
-        btn = GetButton14()
+        ButtonControl17 = CType(btn, ButtonNC)
+        btn = Button14
         Call BindButton(btn)
-        Call SetButton14(CType(btn, ButtonNC))
-        btn = GetResetButton2()
+        Button14 = CType(btn, ButtonNC)
+        btn = ResetButton2
         Call BindButton(btn)
-        Call SetResetButton(CType(btn, ButtonNC))
+        ResetButton2 = CType(btn, ButtonNC)
         btn = GetCopyButton()
         Call BindButton(btn)
-        Call SetCopyButton(CType(btn, ButtonNC))
+        CopyButton = CType(btn, ButtonNC)
         btn = GetHelpButton()
         Call BindButton(btn)
-        Call SetHelpButton(CType(btn, ButtonNC))
-        btn = GetSaveButton()
+        HelpButton = CType(btn, ButtonNC)
+        btn = SaveButton
         Call BindButton(btn)
-        Call SetSaveButton(CType(btn, ButtonNC))
-        cbo = GetWeightComboBox()
+        SaveButton = CType(btn, ButtonNC)
+        cbo = WeightComboBox
         ' DataLabelPosition is used directly as a zero-based index into the position list.
         Call BindComboBoxIndex(cbo, StringTable.ReadString(183328), PlotStructure.DataLabelPosition)
-        Call SetWeightComboBox(cbo)
+        WeightComboBox = cbo
 
-        chk = GetCheckBoxControl02()
-        ctl = GetPanel152()
+        chk = CheckBoxControl02
+        ctl = Panel152
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Axis(0).TickMajor.Active)
-        Call SetPanel152(CType(ctl, PanelNC))
-        Call SetCheckBoxControl02(CType(chk, CheckBoxNC))
-        chk = GetCheckBoxControl01()
-        ctl = GetPanel13()
+        Panel152 = CType(ctl, PanelNC)
+        CheckBoxControl02 = CType(chk, CheckBoxNC)
+        chk = CheckBoxControl01
+        ctl = _panel13
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Axis(1).TickMajor.Active)
-        Call SetPanel13(CType(ctl, PanelNC))
-        Call SetCheckBoxControl01(CType(chk, CheckBoxNC))
-        chk = GetCheckBoxControl04()
-        ctl = GetPanel14()
+        _panel13 = CType(ctl, PanelNC)
+        CheckBoxControl01 = CType(chk, CheckBoxNC)
+        chk = CheckBoxControl04
+        ctl = panel14
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Axis(0).TickMinor.Active)
-        Call SetPanel14(CType(ctl, PanelNC))
-        Call SetCheckBoxControl04(CType(chk, CheckBoxNC))
-        chk = GetCheckBoxControl03()
-        ctl = GetPanel123()
+        panel14 = CType(ctl, PanelNC)
+        CheckBoxControl04 = CType(chk, CheckBoxNC)
+        chk = CheckBoxControl03
+        ctl = Panel123
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Axis(1).TickMinor.Active)
-        Call SetPanel123(CType(ctl, PanelNC))
-        Call SetCheckBoxControl03(CType(chk, CheckBoxNC))
-        chk = GetCheckBoxControl12()
-        ctl = GetPanelNc5()
+        Panel123 = CType(ctl, PanelNC)
+        CheckBoxControl03 = CType(chk, CheckBoxNC)
+        chk = CheckBoxControl12
+        ctl = PanelNc5
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Axis(2).TickMajor.Active)
-        Call SetPanelNc5(CType(ctl, PanelNC))
-        Call SetCheckBoxControl12(CType(chk, CheckBoxNC))
-        chk = GetCheckBoxControl11()
-        ctl = GetPanelNc4()
+        PanelNc5 = CType(ctl, PanelNC)
+        CheckBoxControl12 = CType(chk, CheckBoxNC)
+        chk = CheckBoxControl11
+        ctl = PanelNc4
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Axis(3).TickMajor.Active)
-        Call SetPanelNc4(CType(ctl, PanelNC))
-        Call SetCheckBoxControl11(CType(chk, CheckBoxNC))
+        PanelNc4 = CType(ctl, PanelNC)
+        CheckBoxControl11 = CType(chk, CheckBoxNC)
 
-        btn = GetButton11()
+        btn = Button11
         Call BindButton(btn)
-        Call SetButton112(CType(btn, ButtonNC))
-        btn = GetButton12()
+        Button11 = CType(btn, ButtonNC)
+        btn = Button12
         Call BindButton(btn)
-        Call SetButton12(CType(btn, ButtonNC))
-        btn = GetButton03()
+        Button12 = CType(btn, ButtonNC)
+        btn = Button03
         Call BindButton(btn)
-        Call SetButton032(CType(btn, ButtonNC))
-        btn = GetButton023()
+        Button03 = CType(btn, ButtonNC)
+        btn = Button023
         Call BindButton(btn)
-        Call SetButton022(CType(btn, ButtonNC))
-        btn = GetButton10()
+        Button023 = CType(btn, ButtonNC)
+        btn = button10
         Call BindButton(btn)
-        Call SetButton10(CType(btn, ButtonNC))
-        btn = GetButton042()
+        button10 = CType(btn, ButtonNC)
+        btn = Button042
         Call BindButton(btn)
-        Call SetButton04(CType(btn, ButtonNC))
+        Button042 = CType(btn, ButtonNC)
         btn = GetButtonSlot1()
         Call BindButton(btn)
-        Call SetButtonSlot1(CType(btn, ButtonNC))
+        ButtonSlot1 = CType(btn, ButtonNC)
 
         ' The extra-symbol editors start on Ref(1) and Group(1), and the group list is then filled
         ' from 0.
         With PlotStructure.ExtraSymbols.Ref(1)
             txt = GetTextBox05()
             Call BindTextBox(0, txt, .LocationX)
-            Call SetTextBox05(txt)
+            TextBox05 = txt
             txt = GetTextBox04()
             Call BindTextBox(0, txt, .LocationY)
-            Call SetTextBox04(txt)
+            TextBox04 = txt
         End With
         splitBtn = GetSplitButton012()
         Call BindSymbolButton(splitBtn, PlotStructure.ExtraSymbols.Group(1))
-        Call SetSplitButton013(splitBtn)
+        SplitButton012 = splitBtn
         Call FillExtraGroupList(0)
 
-        btn = GetButtonSlot6()
+        btn = ButtonSlot6
         Call BindButton(btn)
-        Call SetButtonSlot6(CType(btn, ButtonNC))
-        btn = GetButtonSlot5()
+        ButtonSlot6 = CType(btn, ButtonNC)
+        btn = ButtonSlot5
         Call BindButton(btn)
-        Call SetButtonSlot5(CType(btn, ButtonNC))
-        btn = GetButtonSlot8()
+        ButtonSlot5 = CType(btn, ButtonNC)
+        btn = ButtonSlot8
         Call BindButton(btn)
-        Call SetButtonSlot8(CType(btn, ButtonNC))
-        btn = GetButtonSlot7()
+        ButtonSlot8 = CType(btn, ButtonNC)
+        btn = ButtonSlot7
         Call BindButton(btn)
-        Call SetButtonSlot7(CType(btn, ButtonNC))
-        btn = GetButtonSlot13()
+        ButtonSlot7 = CType(btn, ButtonNC)
+        btn = ButtonSlot13
         Call BindButton(btn)
-        Call SetButtonSlot13(CType(btn, ButtonNC))
-        btn = GetButtonSlot12()
+        ButtonSlot13 = CType(btn, ButtonNC)
+        btn = ButtonSlot12
         Call BindButton(btn)
-        Call SetButtonSlot12(CType(btn, ButtonNC))
-        btn = GetButtonSlot15()
+        ButtonSlot12 = CType(btn, ButtonNC)
+        btn = ButtonSlot15
         Call BindButton(btn)
-        Call SetButtonSlot15(CType(btn, ButtonNC))
-        btn = GetButtonSlot14()
+        ButtonSlot15 = CType(btn, ButtonNC)
+        btn = ButtonSlot14
         Call BindButton(btn)
-        Call SetButtonSlot14(CType(btn, ButtonNC))
+        ButtonSlot14 = CType(btn, ButtonNC)
         Call FillLegendList(0)
         Call FillOrderList(0)
 
         chk = CheckBox01()
         ctl = Panel03()
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.PD.ShowBackgroundFrame)
-        Call SetPanel032(CType(ctl, PanelNC))
-        Call SetCheckBox013(CType(chk, CheckBoxNC))
+        Panel032 = CType(ctl, PanelNC)
+        CheckBox013 = CType(chk, CheckBoxNC)
         chk = CheckBox02()
         ctl = Panel06()
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.PD.ShowBackgroundFill)
-        Call SetPanel064(CType(ctl, PanelNC))
-        Call SetCheckBox02(CType(chk, CheckBoxNC))
+        Panel064 = CType(ctl, PanelNC)
+        CheckBox02 = CType(chk, CheckBoxNC)
         chk = CheckBox03()
         ctl = Panel05()
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.PD.ShowInteriorFill)
-        Call SetPanel05(CType(ctl, PanelNC))
-        Call SetCheckBox032(CType(chk, CheckBoxNC))
+        Panel05 = CType(ctl, PanelNC)
+        CheckBox032 = CType(chk, CheckBoxNC)
         splitBtn = SplitButton01()
         Call BindLineGroupButtons(splitBtn, PlotStructure.PD.BackgroundFrame)
-        Call SetSplitButton01(splitBtn)
+        SplitButton01 = splitBtn
         splitBtn = GetSplitButton2()
         Call BindSplitButtonFill(splitBtn, PlotStructure.PD.BackgroundFill)
-        Call SetSplitButton2(splitBtn)
+        SplitButton2 = splitBtn
         splitBtn = GetSplitButton1()
         Call BindSplitButtonFill(splitBtn, PlotStructure.PD.InteriorFill)
-        Call SetSplitButton12(splitBtn)
-        spin = GetSpinBoxNc47()
+        SplitButton1 = splitBtn
+        spin = SpinBoxNc47
         Call BindSpinBox(spin, PlotStructure.PD.BackgroundTransparency)
-        Call SetSpinBoxNc47(spin)
-        spin = GetSpinBoxNc46()
+        SpinBoxNc47 = spin
+        spin = SpinBoxNc46
         Call BindSpinBox(spin, PlotStructure.PD.InteriorTransparency)
-        Call SetSpinBoxNc46(spin)
-        spin = GetSpinBox012()
+        SpinBoxNc46 = spin
+        spin = SpinBox012
         ' The plot margins are bound out of index order (2, 3, 0, 1), each to a fixed spin box.
         Call BindSpinBox(spin, PlotStructure.PD.Margin(2))
-        Call SetSpinBox01(spin)
-        spin = GetSpinBox023()
+        SpinBox012 = spin
+        spin = SpinBox023
         Call BindSpinBox(spin, PlotStructure.PD.Margin(3))
-        Call SetSpinBox023(spin)
-        spin = GetSpinBox043()
+        SpinBox023 = spin
+        spin = SpinBox043
         Call BindSpinBox(spin, PlotStructure.PD.Margin(0))
-        Call SetSpinBox043(spin)
-        spin = GetSpinBox033()
+        SpinBox043 = spin
+        spin = SpinBox033
         Call BindSpinBox(spin, PlotStructure.PD.Margin(1))
-        Call SetSpinBox033(spin)
+        SpinBox033 = spin
 
-        chk = GetShowLabelsCheckBox()
-        ctl = GetResultPanel()
+        chk = ShowLabelsCheckBox
+        ctl = ResultPanel
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.BarS.ShowConnectBetweenMeans)
-        Call SetResultPanel(CType(ctl, PanelNC))
-        Call SetShowLabelsCheckBox(CType(chk, CheckBoxNC))
-        chk = GetOptionCheckBox()
-        ctl = GetFilterPanel()
+        ResultPanel = CType(ctl, PanelNC)
+        ShowLabelsCheckBox = CType(chk, CheckBoxNC)
+        chk = OptionCheckBox
+        ctl = FilterPanel
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.BarS.ShowConnectWithinMeans)
-        Call SetFilterPanel(CType(ctl, PanelNC))
-        Call SetOptionCheckBox(CType(chk, CheckBoxNC))
+        FilterPanel = CType(ctl, PanelNC)
+        OptionCheckBox = CType(chk, CheckBoxNC)
 
-        btn = GetRefreshButton()
+        btn = RefreshButton
         Call BindButton(btn)
-        Call SetRefreshButton(CType(btn, ButtonNC))
-        btn = GetExportButton()
+        RefreshButton = CType(btn, ButtonNC)
+        btn = ExportButton
         Call BindButton(btn)
-        Call SetExportButton(CType(btn, ButtonNC))
-        btn = GetCancelButton()
+        ExportButton = CType(btn, ButtonNC)
+        btn = CancelButton
         Call BindButton(btn)
-        Call SetCancelButton(CType(btn, ButtonNC))
-        btn = GetExitButton()
+        CancelButton = CType(btn, ButtonNC)
+        btn = ExitButton
         Call BindButton(btn)
-        Call SetExitButton(CType(btn, ButtonNC))
-        chk = GetTickCheckBox()
+        ExitButton = CType(btn, ButtonNC)
+        chk = TickCheckBox
         Call BindCheckBox(chk, PlotStructure.BarS.Stack)
-        Call SetTickCheckBox(CType(chk, CheckBoxNC))
+        TickCheckBox = CType(chk, CheckBoxNC)
 
-        chk = GetGridCheckBox2()
-        ctl = GetToolbarPanel()
+        chk = GridCheckBox2
+        ctl = ToolbarPanel
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.DataLabel.Active)
-        Call SetToolbarPanel2(CType(ctl, PanelNC))
-        Call SetGridCheckBox(CType(chk, CheckBoxNC))
-        chk = GetLabelsCheckBox()
-        ctl = GetCancelButton()
+        ToolbarPanel = CType(ctl, PanelNC)
+        GridCheckBox2 = CType(chk, CheckBoxNC)
+        chk = LabelsCheckBox
+        ctl = CancelButton
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.BarS.ShowSymbol)
-        Call SetCancelButton(CType(ctl, ButtonNC))
-        Call SetLabelsCheckBox(CType(chk, CheckBoxNC))
-        chk = GetFooterCheckBox()
-        ctl = GetFramePanel()
+        CancelButton = CType(ctl, ButtonNC)
+        LabelsCheckBox = CType(chk, CheckBoxNC)
+        chk = FooterCheckBox
+        ctl = FramePanel
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.BarS.ShowFill)
-        Call SetFramePanel(CType(ctl, PanelNC))
-        Call SetCheckBox1(CType(chk, CheckBoxNC))
-        chk = GetCheckBox22()
-        ctl = GetCanvasPanel()
+        FramePanel = CType(ctl, PanelNC)
+        FooterCheckBox = CType(chk, CheckBoxNC)
+        chk = CheckBox22
+        ctl = CanvasPanel
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.BarS.ShowBorder)
-        Call SetCanvasPanel(CType(ctl, PanelNC))
-        Call SetCheckBox22(CType(chk, CheckBoxNC))
-        chk = GetGridCheckBox()
-        ctl = GetLegendPanel2()
+        CanvasPanel = CType(ctl, PanelNC)
+        CheckBox22 = CType(chk, CheckBoxNC)
+        chk = GridCheckBox
+        ctl = LegendPanel2
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.BarS.ShowLine)
-        Call SetLegendPanel(CType(ctl, PanelNC))
-        Call SetGridCheckBox2(CType(chk, CheckBoxNC))
+        LegendPanel2 = CType(ctl, PanelNC)
+        GridCheckBox = CType(chk, CheckBoxNC)
 
-        spin = GetSpinBoxE()
+        spin = SpinBoxE
         Call BindSpinBox(spin, PlotStructure.PD.DataHeight)
-        Call SetSpinBoxE(spin)
-        spin = GetSpinBoxD()
+        SpinBoxE = spin
+        spin = SpinBoxD
         Call BindSpinBox(spin, PlotStructure.PD.DataWidth)
-        Call SetSpinBoxD(spin)
+        SpinBoxD = spin
         ' These five panels are disabled on every call, whatever the stored settings are.
         GetPanel03().Enabled = False
         GetPanel82().Enabled = False
-        GetPanel11().Enabled = False
+        panel11.Enabled = False
         GetPanel6().Enabled = False
         GetPanel114().Enabled = False
         Call FillGroupList(0)
@@ -783,202 +783,202 @@ Partial Public Class ForestPlotFrm
             GetCheckedListBox1().SelectedIndex = 0
         End If
 
-        btn = GetButtonControl09()
+        btn = ButtonControl09
         Call BindButton(btn)
-        Call SetButtonControl09(CType(btn, ButtonNC))
-        btn = GetButton54()
+        ButtonControl09 = CType(btn, ButtonNC)
+        btn = Button54
         Call BindButton(btn)
-        Call SetButton13(CType(btn, ButtonNC))
+        Button54 = CType(btn, ButtonNC)
         Call InitializeLegendRadios()
 
-        chk = GetCheckBox4()
-        ctl = GetPanel51()
+        chk = checkBox4
+        ctl = Panel51
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Legend.Label.Active)
-        Call SetPanel51(CType(ctl, PanelNC))
-        Call SetCheckBox4(CType(chk, CheckBoxNC))
-        chk = GetCheckBox522()
-        ctl = GetPanel53()
+        Panel51 = CType(ctl, PanelNC)
+        checkBox4 = CType(chk, CheckBoxNC)
+        chk = CheckBox522
+        ctl = Panel53
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Legend.Label2.Active)
-        Call SetPanel53(CType(ctl, PanelNC))
-        Call SetCheckBox52(CType(chk, CheckBoxNC))
-        chk = GetCheckBox52()
+        Panel53 = CType(ctl, PanelNC)
+        CheckBox522 = CType(chk, CheckBoxNC)
+        chk = CheckBox52
         Call BindCheckBox(chk, PlotStructure.Legend.Active)
-        Call SetCheckBox53(CType(chk, CheckBoxNC))
-        chk = GetCheckBoxNc53()
-        ctl = GetPanelNc54()
+        CheckBox52 = CType(chk, CheckBoxNC)
+        chk = CheckBoxNc53
+        ctl = PanelNc54
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Legend.ShowFrame)
-        Call SetRootPanel(CType(ctl, PanelNC))
-        Call SetCheckBoxNc53(CType(chk, CheckBoxNC))
-        chk = GetCheckBox()
-        ctl = GetPanel()
+        PanelNc54 = CType(ctl, PanelNC)
+        CheckBoxNc53 = CType(chk, CheckBoxNC)
+        chk = CheckBox
+        ctl = Panel
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Legend.ShowFill)
-        Call SetPanel(CType(ctl, PanelNC))
-        Call SetCheckBox(CType(chk, CheckBoxNC))
-        chk = GetCheckBox30()
-        Dim pnlA As Panel = GetPanel31()
-        Dim pnlB As Panel = GetPanel23()
+        Panel = CType(ctl, PanelNC)
+        CheckBox = CType(chk, CheckBoxNC)
+        chk = CheckBox30
+        Dim pnlA As Panel = Panel31
+        Dim pnlB As Panel = Panel23
         ' One check box drives two panels. The two setters run in the reverse order from the
         ' getters.
         Call BindCheckBoxPanels(chk, pnlA, pnlB, PlotStructure.Legend.ShowGroups)
-        Call SetPanel23(CType(pnlB, PanelNC))
-        Call SetPanel31(CType(pnlA, PanelNC))
-        Call SetCheckBox30(CType(chk, CheckBoxNC))
+        Panel23 = CType(pnlB, PanelNC)
+        Panel31 = CType(pnlA, PanelNC)
+        CheckBox30 = CType(chk, CheckBoxNC)
 
-        chk = GetCheckBox49()
+        chk = CheckBox49
         Call BindCheckBox(chk, PlotStructure.Legend.GLab(1).NewColumn)
-        Call SetCheckBox49(CType(chk, CheckBoxNC))
-        chk = GetCheckBox112()
+        CheckBox49 = CType(chk, CheckBoxNC)
+        chk = CheckBox112
         Call BindCheckBox(chk, PlotStructure.Legend.TLab(1).NewColumn)
-        Call SetCheckBox11(CType(chk, CheckBoxNC))
-        chk = GetCheckBox28()
+        CheckBox112 = CType(chk, CheckBoxNC)
+        chk = CheckBox28
         Call BindCheckBox(chk, PlotStructure.Legend.VLab(1).NewColumn)
-        Call SetCheckBox28(CType(chk, CheckBoxNC))
-        chk = GetCheckBox29()
+        CheckBox28 = CType(chk, CheckBoxNC)
+        chk = CheckBox29
         Call BindCheckBox(chk, PlotStructure.Legend.SLab(1).NewColumn)
-        Call SetCheckBox29(CType(chk, CheckBoxNC))
+        CheckBox29 = CType(chk, CheckBoxNC)
 
-        chk = GetCheckBox7()
-        ctl = GetPanel5()
+        chk = CheckBox7
+        ctl = _panel5
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Legend.GLab(1).ShowVertSpace)
-        Call SetPanel5(CType(ctl, PanelNC))
-        Call SetCheckBox7(CType(chk, CheckBoxNC))
-        chk = GetCheckBox103()
-        ctl = GetPanel104()
+        _panel5 = CType(ctl, PanelNC)
+        CheckBox7 = CType(chk, CheckBoxNC)
+        chk = CheckBox103
+        ctl = Panel104
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Legend.TLab(1).ShowVertSpace)
-        Call SetPanel104(CType(ctl, PanelNC))
-        Call SetCheckBox103(CType(chk, CheckBoxNC))
-        chk = GetCheckBox10()
-        ctl = GetPanel8()
+        Panel104 = CType(ctl, PanelNC)
+        CheckBox103 = CType(chk, CheckBoxNC)
+        chk = CheckBox10
+        ctl = panel8
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Legend.VLab(1).ShowVertSpace)
-        Call SetPanel8(CType(ctl, PanelNC))
-        Call SetCheckBox102(CType(chk, CheckBoxNC))
-        chk = GetCheckBox13()
-        ctl = GetPanel112()
+        panel8 = CType(ctl, PanelNC)
+        CheckBox10 = CType(chk, CheckBoxNC)
+        chk = CheckBox13
+        ctl = Panel112
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Legend.SLab(1).ShowVertSpace)
-        Call SetPanel113(CType(ctl, PanelNC))
-        Call SetCheckBox13(CType(chk, CheckBoxNC))
+        Panel112 = CType(ctl, PanelNC)
+        CheckBox13 = CType(chk, CheckBoxNC)
 
-        chk = GetCheckBox262()
-        ctl = GetPanel24()
+        chk = CheckBox262
+        ctl = Panel24
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Legend.GLab(1).CustomTitle)
-        Call SetPanel24(CType(ctl, PanelNC))
-        Call SetCheckBox26(CType(chk, CheckBoxNC))
-        chk = GetCheckBox92()
-        ctl = GetPanel9()
+        Panel24 = CType(ctl, PanelNC)
+        CheckBox262 = CType(chk, CheckBoxNC)
+        chk = CheckBox92
+        ctl = _panel9
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Legend.TLab(1).CustomTitle)
-        Call SetPanel9(CType(ctl, PanelNC))
-        Call SetCheckBox9(CType(chk, CheckBoxNC))
-        chk = GetCheckBox33()
-        ctl = GetPanel29()
+        _panel9 = CType(ctl, PanelNC)
+        CheckBox92 = CType(chk, CheckBoxNC)
+        chk = CheckBox33
+        ctl = Panel29
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Legend.VLab(1).CustomTitle)
-        Call SetPanel29(CType(ctl, PanelNC))
-        Call SetCheckBox33(CType(chk, CheckBoxNC))
-        chk = GetCheckBox38()
-        ctl = GetPanel34()
+        Panel29 = CType(ctl, PanelNC)
+        CheckBox33 = CType(chk, CheckBoxNC)
+        chk = CheckBox38
+        ctl = Panel34
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Legend.SLab(1).CustomTitle)
-        Call SetPanel34(CType(ctl, PanelNC))
-        Call SetCheckBox38(CType(chk, CheckBoxNC))
+        Panel34 = CType(ctl, PanelNC)
+        CheckBox38 = CType(chk, CheckBoxNC)
 
         legendLabelItems = StringTable.ReadString(60160)
-        cbo = GetComboBox3()
+        cbo = ComboBox3
         Call BindComboBoxText(cbo, legendLabelItems, PlotStructure.Legend.Label.Text)
-        Call SetComboBox32(cbo)
-        cbo = GetComboBox25()
+        ComboBox3 = cbo
+        cbo = ComboBox25
         Call BindComboBoxText(cbo, legendLabelItems, PlotStructure.Legend.Label2.Text)
-        Call SetComboBox24(cbo)
+        ComboBox25 = cbo
         splitBtn = GetSplitButtonB()
         Call BindSplitButtonFill(splitBtn, PlotStructure.Legend.Fill)
-        Call SetSplitButtonB(splitBtn)
+        SplitButtonB = splitBtn
         splitBtn = GetSplitButtonA()
         Call BindLineGroupButtons(splitBtn, PlotStructure.Legend.Frame)
-        Call SetSplitButtonA(splitBtn)
+        SplitButtonA = splitBtn
 
-        btn = GetButton32()
+        btn = Button32
         Call BindButton(btn)
-        Call SetButton32(CType(btn, ButtonNC))
-        btn = GetButton3()
+        Button32 = CType(btn, ButtonNC)
+        btn = Button3
         Call BindButton(btn)
-        Call SetButton3(CType(btn, ButtonNC))
-        btn = GetButton043()
+        Button3 = CType(btn, ButtonNC)
+        btn = Button043
         Call BindButton(btn)
-        Call SetButton043(CType(btn, ButtonNC))
-        btn = GetForestButton()
+        Button043 = CType(btn, ButtonNC)
+        btn = ForestButton
         Call BindButton(btn)
-        Call SetForestButton(CType(btn, ButtonNC))
-        btn = GetButton063()
+        ForestButton = CType(btn, ButtonNC)
+        btn = Button063
         Call BindButton(btn)
-        Call SetButton06(CType(btn, ButtonNC))
-        btn = GetButton052()
+        Button063 = CType(btn, ButtonNC)
+        btn = Button052
         Call BindButton(btn)
-        Call SetButton053(CType(btn, ButtonNC))
-        btn = GetLayoutFontButton()
+        Button052 = CType(btn, ButtonNC)
+        btn = LayoutFontButton
         Call BindButton(btn)
-        Call SetLayoutFontButton(CType(btn, ButtonNC))
-        btn = GetLabelFontButton()
+        LayoutFontButton = CType(btn, ButtonNC)
+        btn = LabelFontButton
         Call BindButton(btn)
-        Call SetLabelFontButton(CType(btn, ButtonNC))
-        btn = GetLayoutShiftButton()
+        LabelFontButton = CType(btn, ButtonNC)
+        btn = LayoutShiftButton
         Call BindButton(btn)
-        Call SetLayoutShiftButton(CType(btn, ButtonNC))
-        btn = GetLabelShiftButton()
+        LayoutShiftButton = CType(btn, ButtonNC)
+        btn = LabelShiftButton
         Call BindButton(btn)
-        Call SetLabelShiftButton(CType(btn, ButtonNC))
-        btn = GetButton012()
+        LabelShiftButton = CType(btn, ButtonNC)
+        btn = Button012
         Call BindButton(btn)
-        Call SetButton012(CType(btn, ButtonNC))
-        btn = GetButton053()
+        Button012 = CType(btn, ButtonNC)
+        btn = Button053
         Call BindButton(btn)
-        Call SetButton052(CType(btn, ButtonNC))
-        btn = GetButton07()
+        Button053 = CType(btn, ButtonNC)
+        btn = Button07
         Call BindButton(btn)
-        Call SetButton072(CType(btn, ButtonNC))
-        btn = GetButton04()
+        Button07 = CType(btn, ButtonNC)
+        btn = Button04
         Call BindButton(btn)
-        Call SetButton042(CType(btn, ButtonNC))
-        btn = GetButton033()
+        Button04 = CType(btn, ButtonNC)
+        btn = Button033
         Call BindButton(btn)
-        Call SetButton033(CType(btn, ButtonNC))
-        btn = GetButton072()
+        Button033 = CType(btn, ButtonNC)
+        btn = Button072
         Call BindButton(btn)
-        Call SetButton07(CType(btn, ButtonNC))
-        btn = GetButton022()
+        Button072 = CType(btn, ButtonNC)
+        btn = Button022
         Call BindButton(btn)
-        Call SetButton024(CType(btn, ButtonNC))
-        btn = GetButton062()
+        Button022 = CType(btn, ButtonNC)
+        btn = Button062
         Call BindButton(btn)
-        Call SetButton063(CType(btn, ButtonNC))
+        Button062 = CType(btn, ButtonNC)
 
-        spin = GetSpinBoxG()
+        spin = SpinBoxG
         ' The example section reads NumGrp1s and NumGrp2s into spin boxes and the axis limits into
         ' text combos through CStr.
         Call BindSpinBox(spin, PlotStructure.Ex.NumGrp1s)
-        Call SetForestSpinBox(spin)
-        spin = GetScaleSpinBox()
+        SpinBoxG = spin
+        spin = ScaleSpinBox
         Call BindSpinBox(spin, PlotStructure.Ex.NumGrp2s)
-        Call SetScaleSpinBox(spin)
+        ScaleSpinBox = spin
         cbo = ComboBox12()
         Call BindComboBoxText(cbo, StringTable.ReadString(80702), CStr(PlotStructure.Ex.Y1Min))
-        Call SetComboBox122(cbo)
+        ComboBox122 = cbo
         cbo = ComboBox11()
         Call BindComboBoxText(cbo, StringTable.ReadString(80813), CStr(PlotStructure.Ex.Y1Max))
-        Call SetComboBox11(cbo)
-        cbo = GetColorComboBox()
+        ComboBox11 = cbo
+        cbo = ColorComboBox
         ' Y2Min and Y2Max share one list, and XMin and XMax share another. Y1Min and Y1Max each
         ' have their own list.
         Call BindComboBoxText(cbo, StringTable.ReadString(183417), CStr(PlotStructure.Ex.Y2Min))
-        Call SetColorComboBox(cbo)
-        cbo = GetFontComboBox()
+        ColorComboBox = cbo
+        cbo = FontComboBox
         Call BindComboBoxText(cbo, StringTable.ReadString(183417), CStr(PlotStructure.Ex.Y2Max))
-        Call SetFontComboBox(cbo)
-        cbo = GetOrderComboBox()
+        FontComboBox = cbo
+        cbo = OrderComboBox
         Call BindComboBoxText(cbo, StringTable.ReadString(183458), CStr(PlotStructure.Ex.XMin))
-        Call SetOrderComboBox(cbo)
-        cbo = GetScaleComboBox()
+        OrderComboBox = cbo
+        cbo = ScaleComboBox
         Call BindComboBoxText(cbo, StringTable.ReadString(183458), CStr(PlotStructure.Ex.XMax))
-        Call SetScaleComboBox(cbo)
+        ScaleComboBox = cbo
         btn = Button01()
         Call BindButton(btn)
-        Call SetButton013(CType(btn, ButtonNC))
+        Button013 = CType(btn, ButtonNC)
 
         ' This block runs only on the first initialization, so a later call does not reload
         ' Ex.Custom into these radios or the footer panel. Custom 0 selects auto and disables the
@@ -999,33 +999,33 @@ Partial Public Class ForestPlotFrm
             AddHandler GetAutoExampleRadio().CheckedChanged, AddressOf PlotOptionChanged
         End If
 
-        btn = GetButton28()
+        btn = Button28
         Call BindButton(btn)
-        Call SetButton28(CType(btn, ButtonNC))
-        btn = GetButton27()
+        Button28 = CType(btn, ButtonNC)
+        btn = Button27
         Call BindButton(btn)
-        Call SetButton27(CType(btn, ButtonNC))
-        btn = GetButton22()
+        Button27 = CType(btn, ButtonNC)
+        btn = Button22
         Call BindButton(btn)
-        Call SetButton2(CType(btn, ButtonNC))
-        btn = GetButton1()
+        Button22 = CType(btn, ButtonNC)
+        btn = button1
         Call BindButton(btn)
-        Call SetButton15(CType(btn, ButtonNC))
+        button1 = CType(btn, ButtonNC)
         btn = GetButton31()
         Call BindButton(btn)
-        Call SetButton31(CType(btn, ButtonNC))
-        btn = GetButton30()
+        Button31 = CType(btn, ButtonNC)
+        btn = Button30
         Call BindButton(btn)
-        Call SetButton30(CType(btn, ButtonNC))
-        btn = GetButton36()
+        Button30 = CType(btn, ButtonNC)
+        btn = Button36
         Call BindButton(btn)
-        Call SetButton36(CType(btn, ButtonNC))
-        btn = GetButton35()
+        Button36 = CType(btn, ButtonNC)
+        btn = Button35
         Call BindButton(btn)
-        Call SetButton35(CType(btn, ButtonNC))
-        spin = GetSpinBoxA()
+        Button35 = CType(btn, ButtonNC)
+        spin = SpinBoxA
         Call BindSpinBox(spin, PlotStructure.Legend.Transparency)
-        Call SetSpinBoxA(spin)
+        SpinBoxA = spin
 
         legendItems = StringTable.ReadString(60321)
         ' The & operator treats a Nothing string as empty, so when _pendingText is Nothing this
@@ -1040,45 +1040,45 @@ Partial Public Class ForestPlotFrm
         directionItems = StringTable.ReadString(61168)
         columnCountItems = StringTable.ReadString(61201)
 
-        cbo = GetComboBox22()
+        cbo = ComboBox22
         ' The actual-size list is shared by the group and size label combos, and each combo is
         ' indexed by its own stored value.
         Call BindComboBoxIndex(cbo, actualSizeItems, PlotStructure.Legend.GLabUseActualSymSize)
-        Call SetComboBox22(cbo)
-        cbo = GetComboBox36()
+        ComboBox22 = cbo
+        cbo = ComboBox36
         Call BindComboBoxIndex(cbo, squareItems, PlotStructure.Legend.SLabDisplayAsSquares)
-        Call SetComboBox36(cbo)
-        cbo = GetComboBox38()
+        ComboBox36 = cbo
+        cbo = ComboBox38
         Call BindComboBoxIndex(cbo, actualSizeItems, PlotStructure.Legend.SLabUseActualSymSize)
-        Call SetComboBox38(cbo)
+        ComboBox38 = cbo
         txt = GetTextBox1()
         Call BindTextBox(1, txt, PlotStructure.Legend.TLab(1).CombiningText)
-        Call SetTextBox1(txt)
-        cbo = GetComboBox45()
+        TextBox1 = txt
+        cbo = ComboBox45
         Call BindComboBoxIndex(cbo, columnCountItems, PlotStructure.Legend.NumColumns)
-        Call SetComboBox45(cbo)
-        cbo = GetComboBox48()
+        ComboBox45 = cbo
+        cbo = ComboBox48
         Call BindComboBoxIndex(cbo, directionItems, PlotStructure.Legend.EntryDirection)
-        Call SetComboBox48(cbo)
-        cbo = GetComboBox20()
+        ComboBox48 = cbo
+        cbo = ComboBox20
         Call BindComboBoxIndex(cbo, spacingItems, PlotStructure.Legend.VertSpacingType)
-        Call SetComboBox20(cbo)
-        cbo = GetColorSourceCombo()
+        ComboBox20 = cbo
+        cbo = ColorSourceCombo
         ' The color-source list is shared by the trend and vertical label combos.
         Call BindComboBoxIndex(cbo, StringTable.ReadString(60469), PlotStructure.Legend.TLabColorSource)
-        Call SetColorSourceCombo(cbo)
-        cbo = GetWidthSourceCombo()
+        ColorSourceCombo = cbo
+        cbo = WidthSourceCombo
         Call BindComboBoxIndex(cbo, StringTable.ReadString(117969), PlotStructure.Legend.TLabWidthSource)
-        Call SetWidthSourceCombo(cbo)
-        cbo = GetComboBox023()
+        WidthSourceCombo = cbo
+        cbo = ComboBox023
         Call BindComboBoxIndex(cbo, StringTable.ReadString(60469), PlotStructure.Legend.VLabColorSource)
-        Call SetComboBox022(cbo)
-        cbo = GetComboBox022()
+        ComboBox023 = cbo
+        cbo = ComboBox022
         Call BindComboBoxIndex(cbo, vlabWidthItems, PlotStructure.Legend.VLabWidthSource)
-        Call SetComboBox023(cbo)
-        cbo = GetSelectorComboBox()
+        ComboBox022 = cbo
+        cbo = SelectorComboBox
         Call BindComboBoxIndex(cbo, StringTable.ReadString(61312), PlotStructure.Legend.ActiveOnlyIfMultiGroups)
-        Call SetSelectorComboBox(cbo)
+        SelectorComboBox = cbo
 
         ' A width source of 0 disables the trend width panel, and any nonzero value enables it.
         If PlotStructure.Legend.TLabWidthSource = 0 Then
@@ -1096,310 +1096,310 @@ Partial Public Class ForestPlotFrm
 
         spin = GetSpinBox6()
         Call BindSpinBox(spin, PlotStructure.Legend.GLab(1).VerticalSpace)
-        Call SetSpinBox6(spin)
+        SpinBox6 = spin
         spin = GetSpinBox3()
         Call BindSpinBox(spin, PlotStructure.Legend.TLab(1).VerticalSpace)
-        Call SetSpinBox3(spin)
+        SpinBox3 = spin
         spin = GetSpinBox9()
         Call BindSpinBox(spin, PlotStructure.Legend.VLab(1).VerticalSpace)
-        Call SetSpinBox9(spin)
+        SpinBox9 = spin
         spin = GetSpinBox12()
         Call BindSpinBox(spin, PlotStructure.Legend.SLab(1).VerticalSpace)
-        Call SetSpinBox12(spin)
+        SpinBox12 = spin
 
         ' Index 0 and index 1 of GLab, SLab, TLab and VLab are bound to separate spin boxes.
         ' Title, text and the Custom flags below use index 1 only.
-        spin = GetSpinBox042()
+        spin = SpinBox042
         Call BindSpinBox(spin, PlotStructure.Legend.GLab(0).SymbolSize)
-        Call SetSpinBox04(spin)
+        SpinBox042 = spin
         spin = GetForestSpinBoxTwo()
         Call BindSpinBox(spin, PlotStructure.Legend.GLab(1).SymbolSize)
-        Call SetForestSpinBoxTwo(spin)
-        spin = GetSpinBox42()
+        ForestSpinBoxTwo = spin
+        spin = SpinBox42
         Call BindSpinBox(spin, PlotStructure.Legend.SLab(0).SymbolSize)
-        Call SetSpinBox42(spin)
+        SpinBox42 = spin
         spin = GetSpinBox33()
         Call BindSpinBox(spin, PlotStructure.Legend.SLab(1).SymbolSize)
-        Call SetSpinBox33(spin)
-        spin = GetWidthSpin()
+        SpinBox33 = spin
+        spin = WidthSpin
         Call BindSpinBox(spin, PlotStructure.Legend.TLab(0).Width)
-        Call SetWidthSpin(spin)
+        WidthSpin = spin
         spin = GetLabelWidthSpin()
         Call BindSpinBox(spin, PlotStructure.Legend.TLab(1).Width)
-        Call SetLabelWidthSpin(spin)
-        spin = GetLengthSpin()
+        LabelWidthSpin = spin
+        spin = _lengthSpin
         Call BindSpinBox(spin, PlotStructure.Legend.TLab(0).Length)
-        Call SetLengthSpin(spin)
+        _lengthSpin = spin
         spin = GetLabelLengthSpin()
         Call BindSpinBox(spin, PlotStructure.Legend.TLab(1).Length)
-        Call SetLabelLengthSpin(spin)
+        LabelLengthSpin = spin
 
-        spin = GetSpinBox032()
+        spin = SpinBox032
         Call BindSpinBox(spin, PlotStructure.Legend.VLab(0).Width)
-        Call SetSpinBox03(spin)
-        spin = GetSpinBox04()
+        SpinBox032 = spin
+        spin = SpinBox04
         Call BindSpinBox(spin, PlotStructure.Legend.VLab(0).Length)
-        Call SetSpinBox042(spin)
+        SpinBox04 = spin
         spin = GetSpinBox02()
         Call BindSpinBox(spin, PlotStructure.Legend.VLab(1).Width)
-        Call SetSpinBox022(spin)
+        SpinBox02 = spin
         spin = GetSpinBox013()
         Call BindSpinBox(spin, PlotStructure.Legend.VLab(1).Length)
-        Call SetSpinBox012(spin)
+        SpinBox013 = spin
 
         txt = GetTextBox25()
         Call BindTextBox(1, txt, PlotStructure.Legend.GLab(1).Title.Text)
-        Call SetTextBox25(txt)
+        TextBox25 = txt
         txt = GetTextBox2()
         Call BindTextBox(1, txt, PlotStructure.Legend.TLab(1).Title.Text)
-        Call SetTextBox2(txt)
+        TextBox2 = txt
         txt = GetTextBox32()
         Call BindTextBox(1, txt, PlotStructure.Legend.VLab(1).Title.Text)
-        Call SetTextBox32(txt)
+        TextBox32 = txt
         txt = GetTextBox37()
         Call BindTextBox(1, txt, PlotStructure.Legend.SLab(1).Title.Text)
-        Call SetTextBox37(txt)
+        TextBox37 = txt
         txt = GetTextBox06()
         Call BindTextBox(1, txt, PlotStructure.Legend.GLab(1).TxT.Text)
-        Call SetTextBox06(txt)
+        TextBox06 = txt
         cbo = GetTrendLineLabelCombo()
         Call BindComboBoxText(cbo, StringTable.ReadString(108328), PlotStructure.Legend.TLab(1).TxT.Text)
-        Call SetTrendLineLabelCombo(cbo)
+        TrendLineLabelCombo = cbo
         txt = GetTextBox012()
         Call BindTextBox(1, txt, PlotStructure.Legend.VLab(1).TxT.Text)
-        Call SetTextBox01(txt)
+        TextBox012 = txt
         txt = GetTextBox02()
         Call BindTextBox(1, txt, PlotStructure.Legend.SLab(1).TxT.Text)
-        Call SetTextBox022(txt)
+        TextBox02 = txt
 
-        chk = GetCheckBox023()
-        ctl = GetPanel09()
+        chk = CheckBox023
+        ctl = Panel09
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Legend.GLab(1).CustomFont)
-        Call SetPanel094(CType(ctl, PanelNC))
-        Call SetCheckBox023(CType(chk, CheckBoxNC))
-        chk = GetCheckBox013()
-        ctl = GetPanel103()
+        Panel09 = CType(ctl, PanelNC)
+        CheckBox023 = CType(chk, CheckBoxNC)
+        chk = CheckBox013
+        ctl = Panel103
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Legend.GLab(1).CustomLabel)
-        Call SetPanel105(CType(ctl, PanelNC))
-        Call SetCheckBox01(CType(chk, CheckBoxNC))
-        chk = GetCheckBox03()
-        ctl = GetPanel083()
+        Panel103 = CType(ctl, PanelNC)
+        CheckBox013 = CType(chk, CheckBoxNC)
+        chk = CheckBox03
+        ctl = Panel083
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Legend.GLab(1).CustomLayout)
-        Call SetPanel08(CType(ctl, PanelNC))
-        Call SetCheckBox033(CType(chk, CheckBoxNC))
-        chk = GetCheckBox26()
-        ctl = GetPanel27()
+        Panel083 = CType(ctl, PanelNC)
+        CheckBox03 = CType(chk, CheckBoxNC)
+        chk = CheckBox26
+        ctl = Panel27
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Legend.GLab(1).CustomSize)
-        Call SetPanel27(CType(ctl, PanelNC))
-        Call SetCheckBox262(CType(chk, CheckBoxNC))
-        chk = GetCustomFontCheck()
-        ctl = GetShiftPanel()
+        Panel27 = CType(ctl, PanelNC)
+        CheckBox26 = CType(chk, CheckBoxNC)
+        chk = CustomFontCheck
+        ctl = ShiftPanel
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Legend.TLab(1).CustomFont)
-        Call SetShiftPanel(CType(ctl, PanelNC))
-        Call SetCustomFontCheck(CType(chk, CheckBoxNC))
-        chk = GetCustomLayoutCheck()
-        ctl = GetLabelFontPanel()
+        ShiftPanel = CType(ctl, PanelNC)
+        CustomFontCheck = CType(chk, CheckBoxNC)
+        chk = CustomLayoutCheck
+        ctl = LabelFontPanel
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Legend.TLab(1).CustomLayout)
-        Call SetLabelFontPanel(CType(ctl, PanelNC))
-        Call SetCustomLayoutCheck(CType(chk, CheckBoxNC))
-        chk = GetCustomWidthCheck()
-        ctl = GetLabelLengthPanel()
+        LabelFontPanel = CType(ctl, PanelNC)
+        CustomLayoutCheck = CType(chk, CheckBoxNC)
+        chk = CustomWidthCheck
+        ctl = LabelLengthPanel
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Legend.TLab(1).CustomWidth)
-        Call SetLabelLengthPanel(CType(ctl, PanelNC))
-        Call SetCustomWidthCheck(CType(chk, CheckBoxNC))
-        chk = GetCustomLengthCheck()
-        ctl = GetPanel116()
+        LabelLengthPanel = CType(ctl, PanelNC)
+        CustomWidthCheck = CType(chk, CheckBoxNC)
+        chk = CustomLengthCheck
+        ctl = Panel116
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Legend.TLab(1).CustomLength)
-        Call SetMainPanel2(CType(ctl, PanelNC))
-        Call SetCustomLengthCheck(CType(chk, CheckBoxNC))
-        chk = GetCheckBox042()
-        ctl = GetPanel072()
+        Panel116 = CType(ctl, PanelNC)
+        CustomLengthCheck = CType(chk, CheckBoxNC)
+        chk = CheckBox042
+        ctl = Panel072
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Legend.VLab(1).CustomFont)
-        Call SetPanel07(CType(ctl, PanelNC))
-        Call SetCheckBox042(CType(chk, CheckBoxNC))
-        chk = GetCheckBox032()
-        ctl = GetPanel06()
+        Panel072 = CType(ctl, PanelNC)
+        CheckBox042 = CType(chk, CheckBoxNC)
+        chk = CheckBox032
+        ctl = Panel06
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Legend.VLab(1).CustomLayout)
-        Call SetPanel063(CType(ctl, PanelNC))
-        Call SetCheckBox03(CType(chk, CheckBoxNC))
-        chk = GetCheckBox022()
-        ctl = GetPanel053()
+        Panel06 = CType(ctl, PanelNC)
+        CheckBox032 = CType(chk, CheckBoxNC)
+        chk = CheckBox022
+        ctl = Panel053
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Legend.VLab(1).CustomWidth)
-        Call SetPanel052(CType(ctl, PanelNC))
-        Call SetCheckBox022(CType(chk, CheckBoxNC))
-        chk = GetCheckBox01()
-        ctl = GetPanel042()
+        Panel053 = CType(ctl, PanelNC)
+        CheckBox022 = CType(chk, CheckBoxNC)
+        chk = CheckBox01
+        ctl = Panel042
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Legend.VLab(1).CustomLength)
-        Call SetPanel044(CType(ctl, PanelNC))
-        Call SetCheckBox012(CType(chk, CheckBoxNC))
-        chk = GetCheckBox06()
-        ctl = GetPanel132()
+        Panel042 = CType(ctl, PanelNC)
+        CheckBox01 = CType(chk, CheckBoxNC)
+        chk = CheckBox06
+        ctl = Panel132
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Legend.SLab(1).CustomFont)
-        Call SetPanel132(CType(ctl, PanelNC))
-        Call SetCheckBox06(CType(chk, CheckBoxNC))
-        chk = GetCheckBox05()
-        ctl = GetPanel122()
+        Panel132 = CType(ctl, PanelNC)
+        CheckBox06 = CType(chk, CheckBoxNC)
+        chk = CheckBox05
+        ctl = Panel122
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Legend.SLab(1).CustomLayout)
-        Call SetPanel12(CType(ctl, PanelNC))
-        Call SetCheckBox05(CType(chk, CheckBoxNC))
-        chk = GetCheckBox35()
-        ctl = GetPanel32()
+        Panel122 = CType(ctl, PanelNC)
+        CheckBox05 = CType(chk, CheckBoxNC)
+        chk = CheckBox35
+        ctl = Panel32
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Legend.SLab(1).CustomSize)
-        Call SetPanel322(CType(ctl, PanelNC))
-        Call SetCheckBox35(CType(chk, CheckBoxNC))
+        Panel32 = CType(ctl, PanelNC)
+        CheckBox35 = CType(chk, CheckBoxNC)
 
         ' Legend margins follow the same index order as the inside margins: 0 to 3, each to its
         ' own spin box.
-        spin = GetSpinBox19()
+        spin = SpinBox19
         Call BindSpinBox(spin, PlotStructure.Legend.MarginInside(0))
-        Call SetSpinBox19(spin)
-        spin = GetSpinBox18()
+        SpinBox19 = spin
+        spin = SpinBox18
         Call BindSpinBox(spin, PlotStructure.Legend.MarginInside(1))
-        Call SetSpinBox18(spin)
-        spin = GetSpinBox17()
+        SpinBox18 = spin
+        spin = SpinBox17
         Call BindSpinBox(spin, PlotStructure.Legend.MarginInside(2))
-        Call SetSpinBox17(spin)
-        spin = GetSpinBox16()
+        SpinBox17 = spin
+        spin = SpinBox16
         Call BindSpinBox(spin, PlotStructure.Legend.MarginInside(3))
-        Call SetSpinBox16(spin)
-        spin = GetSpinBox15()
+        SpinBox16 = spin
+        spin = SpinBox15
         Call BindSpinBox(spin, PlotStructure.Legend.MarginInsideBetweenColumns)
-        Call SetSpinBox15(spin)
-        spin = GetSpinBox44()
+        SpinBox15 = spin
+        spin = SpinBox44
         Call BindSpinBox(spin, PlotStructure.Legend.MarginInsideBetweenSymText)
-        Call SetSpinBox44(spin)
-        spin = GetSpinBox14()
+        SpinBox44 = spin
+        spin = SpinBox14
         Call BindSpinBox(spin, PlotStructure.Legend.MarginBetweenRowSections)
-        Call SetSpinBox14(spin)
-        spin = GetSpinBoxF()
+        SpinBox14 = spin
+        spin = SpinBoxF
         Call BindSpinBox(spin, PlotStructure.Legend.Margin(0))
-        Call SetSpinBoxF(spin)
-        spin = GetSpinBox7()
+        SpinBoxF = spin
+        spin = SpinBox7
         Call BindSpinBox(spin, PlotStructure.Legend.Margin(1))
-        Call SetSpinBox7(spin)
-        spin = GetSpinBox10()
+        SpinBox7 = spin
+        spin = SpinBox10
         Call BindSpinBox(spin, PlotStructure.Legend.Margin(2))
-        Call SetSpinBox10(spin)
-        spin = GetSpinBox13()
+        SpinBox10 = spin
+        spin = SpinBox13
         Call BindSpinBox(spin, PlotStructure.Legend.Margin(3))
-        Call SetSpinBox13(spin)
-        spin = GetSpinBox05()
+        SpinBox13 = spin
+        spin = SpinBox05
         Call BindSpinBox(spin, PlotStructure.Legend.SpacingAfter)
-        Call SetSpinBox05(spin)
-        spin = GetSpinBox06()
+        SpinBox05 = spin
+        spin = SpinBox06
         Call BindSpinBox(spin, PlotStructure.Legend.SpacingBefore)
-        Call SetSpinBox0(spin)
-        spin = GetSpinBoxC()
+        SpinBox06 = spin
+        spin = SpinBoxC
         Call BindSpinBox(spin, PlotStructure.Legend.ShiftV)
-        Call SetSpinBoxC(spin)
-        spin = GetSpinBoxB()
+        SpinBoxC = spin
+        spin = SpinBoxB
         Call BindSpinBox(spin, PlotStructure.Legend.ShiftH)
-        Call SetSpinBoxB(spin)
+        SpinBoxB = spin
 
         ' The connection list and legend symbols are applied after every legend control above has
         ' been loaded.
         Call FillConnectionList()
         Call ApplyLegendSymbols()
-        btn = GetCloseButton()
+        btn = CloseButton
         Call BindButton(btn)
-        Call SetCloseButton(CType(btn, ButtonNC))
-        btn = GetRunButton()
+        CloseButton = CType(btn, ButtonNC)
+        btn = RunButton
         Call BindButton(btn)
-        Call SetRunButton(CType(btn, ButtonNC))
+        RunButton = CType(btn, ButtonNC)
         splitBtn = GetExportSplitButton()
         Call BindLineGroupButtons(splitBtn, PlotStructure.BarS.ConnectBetweenMeans.Line)
-        Call SetExportSplitButton(splitBtn)
+        ExportSplitButton = splitBtn
         txt = GetForestTextBox4()
         ' These four text boxes are bound to an empty string, not to a PlotStructure field. Every
         ' call therefore clears them.
         Call BindTextBox(0, txt, "")
-        Call SetForestTextBox4(txt)
+        ForestTextBox4 = txt
         txt = GetForestTextBox2()
         Call BindTextBox(0, txt, "")
-        Call SetForestTextBox2(txt)
+        ForestTextBox2 = txt
         txt = GetForestTextBox3()
         Call BindTextBox(0, txt, "")
-        Call SetForestTextBox3(txt)
+        ForestTextBox3 = txt
         txt = GetForestTextBox1()
         Call BindTextBox(0, txt, "")
-        Call SetForestTextBox1(txt)
+        ForestTextBox1 = txt
         ' The line list is filled from 0, and the line split button below is bound to Line(1).
         Call FillLineList(0)
 
         splitBtn = GetForestSplitButton()
         Call BindLineGroupButtons(splitBtn, PlotStructure.Line(1).Line)
-        Call SetForestSplitButton(splitBtn)
+        ForestSplitButton = splitBtn
         splitBtn = GetPrintSplitButton()
         Call BindLineGroupButtons(splitBtn, PlotStructure.BarExtendLine.Line)
-        Call SetPrintSplitButton(splitBtn)
+        PrintSplitButton = splitBtn
 
         ' The grid check boxes are bound first, then the matching line split buttons in the next
         ' block, one pair each for axes 0 and 3 and for both grid-line entries.
-        chk = GetCheckBox132()
-        ctl = GetPanelNc1()
+        chk = CheckBox132
+        ctl = PanelNc1
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Axis(0).GridMajor.Active)
-        Call SetPanelNc1(CType(ctl, PanelNC))
-        Call SetCheckBox132(CType(chk, CheckBoxNC))
-        chk = GetCheckBox15()
-        ctl = GetPanel16()
+        PanelNc1 = CType(ctl, PanelNC)
+        CheckBox132 = CType(chk, CheckBoxNC)
+        chk = CheckBox15
+        ctl = panel16
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Axis(0).GridMinor.Active)
-        Call SetPanelNc0(CType(ctl, PanelNC))
-        Call SetCheckBox15(CType(chk, CheckBoxNC))
-        chk = GetCheckBox14()
-        ctl = GetPanelNc10()
+        panel16 = CType(ctl, PanelNC)
+        CheckBox15 = CType(chk, CheckBoxNC)
+        chk = CheckBox14
+        ctl = PanelNc10
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.GridLine1(1).Active)
-        Call SetPanelNc10(CType(ctl, PanelNC))
-        Call SetCheckBox14(CType(chk, CheckBoxNC))
-        chk = GetCheckBox12()
-        ctl = GetPanelNc9()
+        PanelNc10 = CType(ctl, PanelNC)
+        CheckBox14 = CType(chk, CheckBoxNC)
+        chk = CheckBox12
+        ctl = PanelNc9
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.GridLine2(1).Active)
-        Call SetPanelNc9(CType(ctl, PanelNC))
-        Call SetCheckBox122(CType(chk, CheckBoxNC))
-        chk = GetCheckBox102()
-        ctl = GetPanelNc6()
+        PanelNc9 = CType(ctl, PanelNC)
+        CheckBox12 = CType(chk, CheckBoxNC)
+        chk = CheckBox102
+        ctl = PanelNc6
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Axis(3).GridMajor.Active)
-        Call SetPanelNc6(CType(ctl, PanelNC))
-        Call SetCheckBox10(CType(chk, CheckBoxNC))
-        chk = GetCheckBox6()
-        ctl = GetPanel33()
+        PanelNc6 = CType(ctl, PanelNC)
+        CheckBox102 = CType(chk, CheckBoxNC)
+        chk = CheckBox6
+        ctl = panel33
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.Axis(3).GridMinor.Active)
-        Call SetPanel3(CType(ctl, PanelNC))
-        Call SetCheckBox62(CType(chk, CheckBoxNC))
-        chk = GetCheckBox11()
-        ctl = GetPanelNc8()
+        panel33 = CType(ctl, PanelNC)
+        CheckBox6 = CType(chk, CheckBoxNC)
+        chk = CheckBox11
+        ctl = PanelNc8
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.GridLine1(0).Active)
-        Call SetPanelNc8(CType(ctl, PanelNC))
-        Call SetCheckBox112(CType(chk, CheckBoxNC))
-        chk = GetCheckBox16()
-        ctl = GetPanelNc11()
+        PanelNc8 = CType(ctl, PanelNC)
+        CheckBox11 = CType(chk, CheckBoxNC)
+        chk = CheckBox16
+        ctl = PanelNc11
         Call BindCheckBoxEnable(chk, ctl, PlotStructure.GridLine2(0).Active)
-        Call SetPanelNc11(CType(ctl, PanelNC))
-        Call SetCheckBox16(CType(chk, CheckBoxNC))
+        PanelNc11 = CType(ctl, PanelNC)
+        CheckBox16 = CType(chk, CheckBoxNC)
 
         splitBtn = GetSplitButton06()
         Call BindLineGroupButtons(splitBtn, PlotStructure.Axis(0).GridMajor.Line)
-        Call SetSplitButton06(splitBtn)
+        SplitButton06 = splitBtn
         splitBtn = GetSplitButton05()
         Call BindLineGroupButtons(splitBtn, PlotStructure.Axis(0).GridMinor.Line)
-        Call SetSplitButton05(splitBtn)
+        SplitButton05 = splitBtn
         splitBtn = GetSplitButton04()
         Call BindLineGroupButtons(splitBtn, PlotStructure.GridLine1(1).Line)
-        Call SetSplitButton04(splitBtn)
+        SplitButton04 = splitBtn
         splitBtn = GetSplitButton03()
         Call BindLineGroupButtons(splitBtn, PlotStructure.GridLine2(1).Line)
-        Call SetSplitButton03(splitBtn)
+        SplitButton03 = splitBtn
         splitBtn = GetSplitButton09()
         Call BindLineGroupButtons(splitBtn, PlotStructure.Axis(3).GridMajor.Line)
-        Call SetSplitButton09(splitBtn)
+        SplitButton09 = splitBtn
         splitBtn = GetSplitButton12()
         Call BindLineGroupButtons(splitBtn, PlotStructure.Axis(3).GridMinor.Line)
-        Call SetSplitButton1(splitBtn)
+        SplitButton12 = splitBtn
         splitBtn = GetSplitButton08()
         Call BindLineGroupButtons(splitBtn, PlotStructure.GridLine1(0).Line)
-        Call SetSplitButton08(splitBtn)
+        SplitButton08 = splitBtn
         splitBtn = GetSplitButton07()
         Call BindLineGroupButtons(splitBtn, PlotStructure.GridLine2(0).Line)
-        Call SetSplitButton07(splitBtn)
+        SplitButton07 = splitBtn
 
         ' The panel counts as collapsed only when PlotWidth is exactly 1.
         Dim isCollapsed As Boolean = GlobalSettings.PlotWidth = 1
@@ -1408,10 +1408,10 @@ Partial Public Class ForestPlotFrm
         pnlA = Panel09()
         Dim splitCtr As SplitContainer = SplitContainer01()
         Call ChartHelpers.TogglePanelCollapse(isCollapsed, btn, pnlB, pnlA, splitCtr)
-        Call SetSplitContainer01(splitCtr)
-        Call SetPanel093(CType(pnlA, PanelNC))
-        Call SetPanelCurved01(CType(pnlB, PanelCurvedNC))
-        Call SetButton023(CType(btn, ButtonNC))
+        SplitContainer01 = splitCtr
+        Panel093 = CType(pnlA, PanelNC)
+        PanelCurved01 = CType(pnlB, PanelCurvedNC)
+        Button023 = CType(btn, ButtonNC)
         ' The image test is on 0, not 1. A PlotWidth of 0 gets the expand image, and every other
         ' value, including 1, gets the collapse image.
         If GlobalSettings.PlotWidth = 0 Then

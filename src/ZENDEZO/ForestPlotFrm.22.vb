@@ -19,15 +19,15 @@ Partial Public NotInheritable Class ForestPlotFrm
     Private Sub ApplyBarOrDotVisibility()
         Select Case PlotStructure.BarS.BarOrDot
             Case Enums._BarOrDot.Bar
-                GetFooterHeadingRule().LabelText = "Dot And Line Options ..."
-                GetHeaderBandPanel().Visible = True
-                GetInfoPanel().Visible = False
-                GetHeaderBandPanel().Left = 6
+                FooterHeadingRule.LabelText = "Dot And Line Options ..."
+                HeaderBandPanel.Visible = True
+                InfoPanel.Visible = False
+                HeaderBandPanel.Left = 6
             Case Enums._BarOrDot.Dot
-                GetFooterHeadingRule().LabelText = "Dot And Line Options ..."
-                GetHeaderBandPanel().Visible = False
-                GetInfoPanel().Visible = True
-                GetInfoPanel().Left = 6
+                FooterHeadingRule.LabelText = "Dot And Line Options ..."
+                HeaderBandPanel.Visible = False
+                InfoPanel.Visible = True
+                InfoPanel.Left = 6
         End Select
     End Sub
 
@@ -37,17 +37,17 @@ Partial Public NotInheritable Class ForestPlotFrm
     ''' </summary>
     Private Sub UpdateFactorControls()
         If PlotStructure.NumFactors = 1 Then
-            GetLabel102().Visible = False
-            GetLabel9().Visible = False
+            Label102.Visible = False
+            Label9.Visible = False
             GetSpinBox1().Visible = False
-            GetLegendPanel().Visible = False
-            GetDetailPanel().Height = 106
+            LegendPanel.Visible = False
+            DetailPanel.Height = 106
         Else
-            GetLabel102().Visible = True
-            GetLabel9().Visible = True
+            Label102.Visible = True
+            Label9.Visible = True
             GetSpinBox1().Visible = True
-            GetLegendPanel().Visible = True
-            GetDetailPanel().Height = 106
+            LegendPanel.Visible = True
+            DetailPanel.Height = 106
         End If
     End Sub
 
@@ -103,9 +103,9 @@ Partial Public NotInheritable Class ForestPlotFrm
             GetButtonSlot1().Enabled = True
         End If
         If _dataOffset = 0 Then
-            GetButtonSlot4().Enabled = False
+            ButtonSlot4.Enabled = False
         Else
-            GetButtonSlot4().Enabled = True
+            ButtonSlot4.Enabled = True
         End If
     End Sub
 

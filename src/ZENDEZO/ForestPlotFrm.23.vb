@@ -11,31 +11,31 @@ Partial Public NotInheritable Class ForestPlotFrm
         ' Later calls only re-check a radio button, so repeated calls never stack handlers that
         ' would fire OnLegendPositionChecked several times.
         If _isInitialized2 = False Then 'the rest of this sub sets up the radio button group
-            AddHandler GetForestRadioButton13().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetForestRadioButton12().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetForestRadioButton11().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetForestRadioButton4().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetForestRadioButton1().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetForestRadioButton21().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetForestRadioButton20().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetForestRadioButton7().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetForestRadioButton3().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetForestRadioButton19().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetForestRadioButton18().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetForestRadioButton17().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetForestRadioButton6().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetForestRadioButton2().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetForestRadioButton16().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetForestRadioButton15().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetForestRadioButton14().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetForestRadioButton5().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetForestRadioButton10().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetForestRadioButton9().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetForestRadioButton8().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetRadioButton04().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetRadioButton03().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetRadioButton02().CheckedChanged, AddressOf OnLegendPositionChecked
-            AddHandler GetRadioButton01().CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler ForestRadioButton13.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler ForestRadioButton12.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler ForestRadioButton11.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler ForestRadioButton4.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler ForestRadioButton1.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler ForestRadioButton21.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler ForestRadioButton20.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler ForestRadioButton7.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler ForestRadioButton3.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler ForestRadioButton19.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler ForestRadioButton18.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler ForestRadioButton17.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler ForestRadioButton6.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler ForestRadioButton2.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler ForestRadioButton16.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler ForestRadioButton15.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler ForestRadioButton14.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler ForestRadioButton5.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler ForestRadioButton10.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler ForestRadioButton9.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler ForestRadioButton8.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler RadioButton04.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler RadioButton03.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler RadioButton02.CheckedChanged, AddressOf OnLegendPositionChecked
+            AddHandler RadioButton01.CheckedChanged, AddressOf OnLegendPositionChecked
         End If
 
         ' Inside 0 and Inside 1 use two separate sets of radio buttons for the same Position
@@ -47,60 +47,60 @@ Partial Public NotInheritable Class ForestPlotFrm
                 Select Case PlotStructure.Legend.Position
 
                     Case 0
-                        GetForestRadioButton13().Checked = True
+                        ForestRadioButton13.Checked = True
                     Case 1
-                        GetForestRadioButton12().Checked = True
+                        ForestRadioButton12.Checked = True
                     Case 2
-                        GetForestRadioButton11().Checked = True
+                        ForestRadioButton11.Checked = True
                     Case 11
-                        GetForestRadioButton5().Checked = True
+                        ForestRadioButton5.Checked = True
                     Case 12
                     Case 3
-                        GetForestRadioButton10().Checked = True
+                        ForestRadioButton10.Checked = True
                     Case 4
-                        GetForestRadioButton9().Checked = True
+                        ForestRadioButton9.Checked = True
                     Case 5
-                        GetForestRadioButton8().Checked = True
+                        ForestRadioButton8.Checked = True
                     Case 6
-                        GetForestRadioButton4().Checked = True
+                        ForestRadioButton4.Checked = True
                     Case 7
-                        GetForestRadioButton3().Checked = True
+                        ForestRadioButton3.Checked = True
                     Case 8
-                        GetForestRadioButton2().Checked = True
+                        ForestRadioButton2.Checked = True
                     Case 9
-                        GetForestRadioButton7().Checked = True
+                        ForestRadioButton7.Checked = True
                     Case 13
-                        GetRadioButton04().Checked = True
+                        RadioButton04.Checked = True
                     Case 14
-                        GetRadioButton03().Checked = True
+                        RadioButton03.Checked = True
                     Case 15
-                        GetRadioButton02().Checked = True
+                        RadioButton02.Checked = True
                     Case 16
-                        GetRadioButton01().Checked = True
+                        RadioButton01.Checked = True
                     Case 10
-                        GetForestRadioButton6().Checked = True
+                        ForestRadioButton6.Checked = True
                 End Select
 
             Case 1
                 Select Case PlotStructure.Legend.Position
                     Case 0
-                        GetForestRadioButton1().Checked = True
+                        ForestRadioButton1.Checked = True
                     Case 1
-                        GetForestRadioButton21().Checked = True
+                        ForestRadioButton21.Checked = True
                     Case 2
-                        GetForestRadioButton20().Checked = True
+                        ForestRadioButton20.Checked = True
                     Case 3
-                        GetForestRadioButton16().Checked = True
+                        ForestRadioButton16.Checked = True
                     Case 4
-                        GetForestRadioButton15().Checked = True
+                        ForestRadioButton15.Checked = True
                     Case 5
-                        GetForestRadioButton14().Checked = True
+                        ForestRadioButton14.Checked = True
                     Case 7
-                        GetForestRadioButton19().Checked = True
+                        ForestRadioButton19.Checked = True
                     Case 12
-                        GetForestRadioButton18().Checked = True
+                        ForestRadioButton18.Checked = True
                     Case 10
-                        GetForestRadioButton17().Checked = True
+                        ForestRadioButton17.Checked = True
                 End Select
 
         End Select
@@ -190,11 +190,11 @@ Partial Public NotInheritable Class ForestPlotFrm
                 ' and both buttons as they were.
                 Select Case PlotStructure.Axis(1).Scale
                     Case 1
-                        GetPanelSlot3().Enabled = False
+                        PanelSlot3.Enabled = False
                         GetCopyButton().Enabled = True
                         GetHelpButton().Enabled = True
                     Case 2
-                        GetPanelSlot3().Enabled = True
+                        PanelSlot3.Enabled = True
                         GetCopyButton().Enabled = False
                         GetHelpButton().Enabled = False
                 End Select
@@ -501,16 +501,16 @@ Partial Public NotInheritable Class ForestPlotFrm
         Next
 
         ' A synthetic left click selects ButtonOrange13 as the starting page.
-        SelectButton(GetButtonOrange13(), New System.Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
+        SelectButton(ButtonOrange13, New System.Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
     End Sub
 
     Private Sub ArrangeLayers()
 
         ' The order matters: each BringToFront puts its control on top, so ExportButton ends up
         ' topmost.
-        GetButtonOrange13().SendToBack()
-        GetButtonOrange1().BringToFront()
-        GetApplyButton2().BringToFront()
+        ButtonOrange13.SendToBack()
+        ButtonOrange1.BringToFront()
+        ApplyButton2.BringToFront()
         ResetButton.BringToFront()
         ExportButton.BringToFront()
 

@@ -88,15 +88,15 @@ Partial Public NotInheritable Class ForestPlotFrm
 
     Private Sub HideTab()
 
-        With GetForestTabControl()
+        With ForestTabControl
 
             ' This is the fourth page, because the index is zero-based. It is stored in _items
             ' before it is removed, so the page object is kept. A second call would add the same
             ' key again, and Collection.Add throws on a duplicate key.
             _tabPageCurrent = .TabPages.Item(3)
-            _items.Add(_tabPageCurrent, GetTabPage52().Name, Nothing, Nothing)
+            _items.Add(_tabPageCurrent, TabPage52.Name, Nothing, Nothing)
 
-            Me.GetForestTabControl().Controls.Remove(_tabPageCurrent)
+            ForestTabControl.Controls.Remove(_tabPageCurrent)
 
         End With
 
@@ -204,7 +204,7 @@ Partial Public NotInheritable Class ForestPlotFrm
                                     ' heading-height above the current button counts as its
                                     ' neighbour. For example, with Top 100 and heading height 30,
                                     ' a button qualifies if its Bottom is between 70 and 100.
-                                    If ctrlObj.Bottom <= _buttonOrangeExtra.Top And ctrlObj.Bottom >= _buttonOrangeExtra.Top - GetFootHeading().Height Then
+                                    If ctrlObj.Bottom <= _buttonOrangeExtra.Top And ctrlObj.Bottom >= _buttonOrangeExtra.Top - FootHeading.Height Then
 
                                         ' A synthetic left click is used so that keyboard moves
                                         ' follow the same selection path as mouse clicks.
@@ -230,7 +230,7 @@ Partial Public NotInheritable Class ForestPlotFrm
 
                                 If TypeOf ctrlObj Is ButtonOrange Then
 
-                                    If ctrlObj.Top >= _buttonOrangeExtra.Bottom And ctrlObj.Top <= _buttonOrangeExtra.Bottom + GetFootHeading().Height Then
+                                    If ctrlObj.Top >= _buttonOrangeExtra.Bottom And ctrlObj.Top <= _buttonOrangeExtra.Bottom + FootHeading.Height Then
 
                                         SelectButton(ctrlObj, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
 
@@ -341,9 +341,9 @@ Partial Public NotInheritable Class ForestPlotFrm
 
 
             Case 0, 1
-                GlobalSettings.IsPrinting = GetCancelInteractiveCheck().Checked
+                GlobalSettings.IsPrinting = CancelInteractiveCheck.Checked
             Case 2
-                GlobalSettings.IsSaved = GetCancelInteractiveCheck().Checked
+                GlobalSettings.IsSaved = CancelInteractiveCheck.Checked
         End Select
     End Sub
 

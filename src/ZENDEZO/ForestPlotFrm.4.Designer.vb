@@ -17,8 +17,6 @@ Partial Class ForestPlotFrm
     Friend WithEvents _label172 As RenlevoControls.LabelNC
     Friend WithEvents _btnAddSymbol As RenlevoControls.ButtonNC
     Friend WithEvents _panelNc73 As RenlevoControls.PanelNC
-    Friend WithEvents _labelNc50 As RenlevoControls.LabelNC
-    Friend WithEvents _labelNc51 As RenlevoControls.LabelNC
     Friend WithEvents _textBoxRefSymbolY As RenlevoControls.TextBoxNC
     Friend WithEvents _labelNc53 As RenlevoControls.LabelNC
     Friend WithEvents _textBoxRefSymbolX As RenlevoControls.TextBoxNC
@@ -45,11 +43,8 @@ Partial Class ForestPlotFrm
     Friend WithEvents _headingUnderline39 As RenlevoControls.HeadingUnderline
     Friend WithEvents _label173 As RenlevoControls.LabelNC
     Friend WithEvents _comboGLabelColorSource As RenlevoControls.ComboBoxNC
-    Friend WithEvents _tabPage17 As System.Windows.Forms.TabPage
     Friend WithEvents _panelNc78 As RenlevoControls.PanelNC
     Friend WithEvents _tabPage18 As System.Windows.Forms.TabPage
-    Friend WithEvents _panelNc79 As RenlevoControls.PanelNC
-    Friend WithEvents _panelNc80 As RenlevoControls.PanelNC
     Friend WithEvents _panelNc85 As RenlevoControls.PanelNC
     Friend WithEvents _panelNc84 As RenlevoControls.PanelNC
     Friend WithEvents _panelNc92 As RenlevoControls.PanelNC

@@ -61,9 +61,9 @@ Partial Public NotInheritable Class ForestPlotFrm
             ' Only the two gap spin boxes change a value; any other sender just redraws.
             Dim name As String = CType(sender, NumericUpDown).Name
             Select Case name
-                Case GetSpinBox2.Name
+                Case SpinBox2.Name
                     ' Decimal-to-Integer rounds to even, e.g. 2.5 becomes 2.
-                    PlotStructure.GapGroup = CType(GetSpinBox2.Value, Integer)
+                    PlotStructure.GapGroup = CType(SpinBox2.Value, Integer)
                 Case GetSpinBox1.Name
                     PlotStructure.GapSubgroup = CType(GetSpinBox1.Value, Integer)
             End Select

@@ -21,131 +21,131 @@ Partial Public NotInheritable Class KMPlotFrm
 			' Select Case takes only the first Name that matches, so every wired box needs a
 			' distinct name or later cases are never reached.
 			Select Case Control_Renamed
-				Case GetSpinBoxSlot104().Name
+				Case SpinBoxSlot104.Name
 					' The list's SelectedIndex starts at 0 and Comments is read from 1, hence the
 					' +1. The current LayType chooses the slot, so each layout keeps its own
 					' rotation and shifts.
-					Plot.Labs.Comments(GetCheckedList7().SelectedIndex + 1).Rotation(Plot.Labs.Comments(GetCheckedList7().SelectedIndex + 1).LayType) = GetSpinBoxSlot104().Value
-				Case GetSpinBoxSlot108().Name
-					Plot.Labs.Comments(GetCheckedList7().SelectedIndex + 1).ShiftV(Plot.Labs.Comments(GetCheckedList7().SelectedIndex + 1).LayType) = GetSpinBoxSlot108().Value
-				Case GetSpinBox22().Name
-					Plot.Labs.Comments(GetCheckedList7().SelectedIndex + 1).ShiftH(Plot.Labs.Comments(GetCheckedList7().SelectedIndex + 1).LayType) = GetSpinBox22().Value
+					Plot.Labs.Comments(GetCheckedList7().SelectedIndex + 1).Rotation(Plot.Labs.Comments(GetCheckedList7().SelectedIndex + 1).LayType) = SpinBoxSlot104.Value
+				Case SpinBoxSlot108.Name
+					Plot.Labs.Comments(GetCheckedList7().SelectedIndex + 1).ShiftV(Plot.Labs.Comments(GetCheckedList7().SelectedIndex + 1).LayType) = SpinBoxSlot108.Value
+				Case SpinBox22.Name
+					Plot.Labs.Comments(GetCheckedList7().SelectedIndex + 1).ShiftH(Plot.Labs.Comments(GetCheckedList7().SelectedIndex + 1).LayType) = SpinBox22.Value
 				Case SpinBox3().Name
 					Plot.PD.DataWidth = SpinBox3().Value
 				Case SpinBox4().Name
 					Plot.PD.DataHeight = SpinBox4().Value
-				Case get_SpinBox5().Name
-					Plot.AtRiskTable.Table.Margin(0) = get_SpinBox5().Value
-				Case get_SpinBox4().Name
-					Plot.AtRiskTable.Table.Margin(1) = get_SpinBox4().Value
-				Case get_SpinBox32().Name
-					Plot.AtRiskTable.Table.Margin(2) = get_SpinBox32().Value
-				Case get_SpinBox6().Name
-					Plot.AtRiskTable.Table.Margin(3) = get_SpinBox6().Value
-				Case get_SpinBox22().Name
-					Plot.AtRiskTable.Table.ShiftV = get_SpinBox22().Value
-				Case get_SpinBox12().Name
-					Plot.AtRiskTable.Table.ShiftH = get_SpinBox12().Value
-				Case GetSpinBoxSlot44().Name
-					Plot.AtRiskTable.Table.Transparency = GetSpinBoxSlot44().Value
-				Case get_SpinBox13().Name
-					Plot.AtRiskTable.Table.MarginInside(0) = get_SpinBox13().Value
-				Case get_SpinBox10().Name
-					Plot.AtRiskTable.Table.MarginInside(1) = get_SpinBox10().Value
-				Case get_SpinBox11().Name
-					Plot.AtRiskTable.Table.MarginInside(2) = get_SpinBox11().Value
-				Case get_SpinBox9().Name
-					Plot.AtRiskTable.Table.MarginInside(3) = get_SpinBox9().Value
-				Case GetSpinBoxSlot20().Name
-					Plot.AtRiskTable.GroupIndent = GetSpinBoxSlot20().Value
-				Case GetSpinBoxSlot26().Name
-					Plot.AtRiskTable.Table.MarginInsideBetweenSymText = GetSpinBoxSlot26().Value
-				Case get_SpinBox122().Name
-					Plot.AtRiskTable.Table.MarginInsideBetweenColumns = get_SpinBox122().Value
-				Case get_SpinBox7().Name
-					Plot.AtRiskTable.Table.SpacingAfter = get_SpinBox7().Value
-				Case get_SpinBox8().Name
-					Plot.AtRiskTable.Table.SpacingBefore = get_SpinBox8().Value
-				Case GetSpinBoxSlot51().Name
+				Case SpinBox5.Name
+					Plot.AtRiskTable.Table.Margin(0) = SpinBox5.Value
+				Case SpinBox4.Name
+					Plot.AtRiskTable.Table.Margin(1) = SpinBox4.Value
+				Case SpinBox32.Name
+					Plot.AtRiskTable.Table.Margin(2) = SpinBox32.Value
+				Case SpinBox6.Name
+					Plot.AtRiskTable.Table.Margin(3) = SpinBox6.Value
+				Case SpinBox22.Name
+					Plot.AtRiskTable.Table.ShiftV = SpinBox22.Value
+				Case SpinBox12.Name
+					Plot.AtRiskTable.Table.ShiftH = SpinBox12.Value
+				Case SpinBoxSlot44.Name
+					Plot.AtRiskTable.Table.Transparency = SpinBoxSlot44.Value
+				Case SpinBox13.Name
+					Plot.AtRiskTable.Table.MarginInside(0) = SpinBox13.Value
+				Case SpinBox10.Name
+					Plot.AtRiskTable.Table.MarginInside(1) = SpinBox10.Value
+				Case SpinBox11.Name
+					Plot.AtRiskTable.Table.MarginInside(2) = SpinBox11.Value
+				Case SpinBox9.Name
+					Plot.AtRiskTable.Table.MarginInside(3) = SpinBox9.Value
+				Case SpinBoxSlot20.Name
+					Plot.AtRiskTable.GroupIndent = SpinBoxSlot20.Value
+				Case SpinBoxSlot26.Name
+					Plot.AtRiskTable.Table.MarginInsideBetweenSymText = SpinBoxSlot26.Value
+				Case SpinBox122.Name
+					Plot.AtRiskTable.Table.MarginInsideBetweenColumns = SpinBox122.Value
+				Case SpinBox7.Name
+					Plot.AtRiskTable.Table.SpacingAfter = SpinBox7.Value
+				Case SpinBox8.Name
+					Plot.AtRiskTable.Table.SpacingBefore = SpinBox8.Value
+				Case SpinBoxSlot51.Name
 					' GLab(0) has its own pair of boxes. The per-group boxes below address the
 					' other entries.
-					Plot.AtRiskTable.Table.GLab(0).Width = GetSpinBoxSlot51().Value
-				Case GetSpinBoxSlot36().Name
-					Plot.AtRiskTable.Table.GLab(0).Length = GetSpinBoxSlot36().Value
-				Case GetSpinBoxSlot29().Name
+					Plot.AtRiskTable.Table.GLab(0).Width = SpinBoxSlot51.Value
+				Case SpinBoxSlot36.Name
+					Plot.AtRiskTable.Table.GLab(0).Length = SpinBoxSlot36.Value
+				Case SpinBoxSlot29.Name
 					' A list position is turned into a group number through GroupOrder. For
 					' example, row 0 reads GroupOrder(1), so the GLab index can differ from the
 					' row shown.
 					Dim G As Integer = Plot.AtRiskTable.Table.GroupOrder(GetCheckedListBoxSlot07().SelectedIndex + 1)
-					Plot.AtRiskTable.Table.GLab(G).Width = GetSpinBoxSlot29().Value
-				Case GetSpinBoxSlot28().Name
+					Plot.AtRiskTable.Table.GLab(G).Width = SpinBoxSlot29.Value
+				Case SpinBoxSlot28.Name
 					Dim G As Integer = Plot.AtRiskTable.Table.GroupOrder(GetCheckedListBoxSlot07().SelectedIndex + 1)
-					Plot.AtRiskTable.Table.GLab(G).Length = GetSpinBoxSlot28().Value
+					Plot.AtRiskTable.Table.GLab(G).Length = SpinBoxSlot28.Value
 
-				Case GetSpinBox10().Name
-					Plot.Legend.MarginInside(0) = GetSpinBox10().Value
-				Case GetSpinBox9().Name
-					Plot.Legend.MarginInside(1) = GetSpinBox9().Value
-				Case GetSpinBox8().Name
-					Plot.Legend.MarginInside(2) = GetSpinBox8().Value
-				Case GetSpinBox72().Name
-					Plot.Legend.MarginInside(3) = GetSpinBox72().Value
-				Case GetSpinBox62().Name
-					Plot.Legend.MarginInsideBetweenColumns = GetSpinBox62().Value
-				Case GetSpinBox53().Name
-					Plot.Legend.MarginBetweenRowSections = GetSpinBox53().Value
-				Case GetSpinBox13().Name
-					Plot.Legend.MarginInsideBetweenSymText = GetSpinBox13().Value
+				Case SpinBox10.Name
+					Plot.Legend.MarginInside(0) = SpinBox10.Value
+				Case SpinBox9.Name
+					Plot.Legend.MarginInside(1) = SpinBox9.Value
+				Case SpinBox8.Name
+					Plot.Legend.MarginInside(2) = SpinBox8.Value
+				Case SpinBox72.Name
+					Plot.Legend.MarginInside(3) = SpinBox72.Value
+				Case SpinBox62.Name
+					Plot.Legend.MarginInsideBetweenColumns = SpinBox62.Value
+				Case SpinBox53.Name
+					Plot.Legend.MarginBetweenRowSections = SpinBox53.Value
+				Case SpinBox13.Name
+					Plot.Legend.MarginInsideBetweenSymText = SpinBox13.Value
 
 				Case SpinBox5().Name
 					Plot.Legend.Margin(0) = SpinBox5().Value
-				Case GetSpinBox32().Name
-					Plot.Legend.Margin(1) = GetSpinBox32().Value
-				Case GetSpinBox42().Name
-					Plot.Legend.Margin(2) = GetSpinBox42().Value
-				Case GetSpinBox54().Name
-					Plot.Legend.Margin(3) = GetSpinBox54().Value
-				Case GetSpinBox14().Name
-					Plot.Legend.SpacingAfter = GetSpinBox14().Value
-				Case GetSpinBox24().Name
-					Plot.Legend.SpacingBefore = GetSpinBox24().Value
+				Case SpinBox32.Name
+					Plot.Legend.Margin(1) = SpinBox32.Value
+				Case SpinBox42.Name
+					Plot.Legend.Margin(2) = SpinBox42.Value
+				Case SpinBox54.Name
+					Plot.Legend.Margin(3) = SpinBox54.Value
+				Case SpinBox14.Name
+					Plot.Legend.SpacingAfter = SpinBox14.Value
+				Case SpinBox24.Name
+					Plot.Legend.SpacingBefore = SpinBox24.Value
 				Case SpinBox2().Name
 					Plot.Legend.ShiftV = SpinBox2().Value
 				Case SpinBox1().Name
 					Plot.Legend.ShiftH = SpinBox1().Value
-				Case GetSpinBox122().Name
-					Plot.Legend.SLab(0).SymbolSize = GetSpinBox122().Value
+				Case SpinBox122.Name
+					Plot.Legend.SLab(0).SymbolSize = SpinBox122.Value
 				Case GetSpinBox11().Name
 					' _intArrayB maps the list row to an SLab index, just as _groupIndexMap and
 					' _vLabOrder do for TLab and VLab.
 					Plot.Legend.SLab(_intArrayB(GetCheckedList2().SelectedIndex + 1)).SymbolSize = GetSpinBox11().Value
-				Case GetSpinBox46().Name
-					Plot.Legend.GLab(0).Width = GetSpinBox46().Value
-				Case GetSpinBox3().Name
-					Plot.Legend.GLab(0).Length = GetSpinBox3().Value
-				Case GetSpinBox50().Name
+				Case SpinBox46.Name
+					Plot.Legend.GLab(0).Width = SpinBox46.Value
+				Case SpinBox3.Name
+					Plot.Legend.GLab(0).Length = SpinBox3.Value
+				Case SpinBox50.Name
 					Dim G As Integer = Plot.Legend.GroupOrder(GetCheckedList4().SelectedIndex + 1)
-					Plot.Legend.GLab(G).Width = GetSpinBox50().Value
-				Case GetSpinBox52().Name
+					Plot.Legend.GLab(G).Width = SpinBox50.Value
+				Case SpinBox52.Name
 					Dim G As Integer = Plot.Legend.GroupOrder(GetCheckedList4().SelectedIndex + 1)
-					Plot.Legend.GLab(G).Length = GetSpinBox52().Value
-				Case GetSpinBox1().Name
+					Plot.Legend.GLab(G).Length = SpinBox52.Value
+				Case SpinBox1.Name
 					Dim G As Integer = Plot.Legend.GroupOrder(GetCheckedList4().SelectedIndex + 1)
-					Plot.Legend.GLab(G).VerticalSpace = GetSpinBox1().Value
-				Case GetSpinBox23().Name
-					Plot.Legend.TLab(_groupIndexMap(GetCheckedList1().SelectedIndex + 1)).VerticalSpace = GetSpinBox23().Value
-				Case GetSpinBox33().Name
-					Plot.Legend.VLab(_vLabOrder(GetCheckedList3().SelectedIndex + 1)).VerticalSpace = GetSpinBox33().Value
-				Case GetSpinBox4().Name
-					Plot.Legend.SLab(_intArrayB(GetCheckedList2().SelectedIndex + 1)).VerticalSpace = GetSpinBox4().Value
-				Case GetSpinBox7().Name
-					Plot.Legend.TLab(0).Width = GetSpinBox7().Value
-				Case GetSpinBox43().Name
-					Plot.Legend.TLab(_groupIndexMap(GetCheckedList1().SelectedIndex + 1)).Width = GetSpinBox43().Value
-				Case GetSpinBox6().Name
-					Plot.Legend.TLab(0).Length = GetSpinBox6().Value
-				Case GetSpinBox5().Name
-					Plot.Legend.TLab(_groupIndexMap(GetCheckedList1().SelectedIndex + 1)).Length = GetSpinBox5().Value
+					Plot.Legend.GLab(G).VerticalSpace = SpinBox1.Value
+				Case SpinBox23.Name
+					Plot.Legend.TLab(_groupIndexMap(GetCheckedList1().SelectedIndex + 1)).VerticalSpace = SpinBox23.Value
+				Case SpinBox33.Name
+					Plot.Legend.VLab(_vLabOrder(GetCheckedList3().SelectedIndex + 1)).VerticalSpace = SpinBox33.Value
+				Case SpinBox4.Name
+					Plot.Legend.SLab(_intArrayB(GetCheckedList2().SelectedIndex + 1)).VerticalSpace = SpinBox4.Value
+				Case SpinBox7.Name
+					Plot.Legend.TLab(0).Width = SpinBox7.Value
+				Case SpinBox43.Name
+					Plot.Legend.TLab(_groupIndexMap(GetCheckedList1().SelectedIndex + 1)).Width = SpinBox43.Value
+				Case SpinBox6.Name
+					Plot.Legend.TLab(0).Length = SpinBox6.Value
+				Case SpinBox5.Name
+					Plot.Legend.TLab(_groupIndexMap(GetCheckedList1().SelectedIndex + 1)).Length = SpinBox5.Value
 				Case SpinBoxSlot37().Name
 					Plot.Legend.VLab(0).Width = SpinBoxSlot37().Value
 				Case SpinBoxSlot26().Name
@@ -154,37 +154,37 @@ Partial Public NotInheritable Class KMPlotFrm
 					Plot.Legend.VLab(0).Length = SpinBoxSlot39().Value
 				Case SpinBoxSlot25().Name
 					Plot.Legend.VLab(_vLabOrder(GetCheckedList3().SelectedIndex + 1)).Length = SpinBoxSlot25().Value
-				Case GetSpinBoxSlot25().Name
+				Case SpinBoxSlot25.Name
 					' The box slots do not follow margin index order (25→2, 24→3, 23→0, 22→1).
 					' Keep these pairings when editing.
-					Plot.PD.Margin(2) = GetSpinBoxSlot25().Value
-				Case GetSpinBoxSlot24().Name
-					Plot.PD.Margin(3) = GetSpinBoxSlot24().Value
-				Case GetSpinBoxSlot23().Name
-					Plot.PD.Margin(0) = GetSpinBoxSlot23().Value
-				Case GetSpinBoxSlot22().Name
-					Plot.PD.Margin(1) = GetSpinBoxSlot22().Value
-				Case get_SpinBox2().Name
-					Plot.PD.BackgroundTransparency = get_SpinBox2().Value
-				Case get_SpinBox1().Name
-					Plot.PD.InteriorTransparency = get_SpinBox1().Value
-				Case get_SpinBox3().Name
-					Plot.Legend.Transparency = get_SpinBox3().Value
+					Plot.PD.Margin(2) = SpinBoxSlot25.Value
+				Case SpinBoxSlot24.Name
+					Plot.PD.Margin(3) = SpinBoxSlot24.Value
+				Case SpinBoxSlot23.Name
+					Plot.PD.Margin(0) = SpinBoxSlot23.Value
+				Case SpinBoxSlot22.Name
+					Plot.PD.Margin(1) = SpinBoxSlot22.Value
+				Case SpinBox2.Name
+					Plot.PD.BackgroundTransparency = SpinBox2.Value
+				Case SpinBox1.Name
+					Plot.PD.InteriorTransparency = SpinBox1.Value
+				Case SpinBox3.Name
+					Plot.Legend.Transparency = SpinBox3.Value
 				Case SpinBox6().Name
 					' This is the only case that sets _dataLimitsChanged, and it is set before the
 					' group count changes.
 					_dataLimitsChanged = True
 					Plot.Ex.NumGroups = SpinBox6().Value
-				Case GetSpinBox142().Name
-					Plot.DataSymShift = GetSpinBox142().Value
-				Case GetSpinBox123().Name
-					Plot.CensorSymShift = GetSpinBox123().Value
-				Case GetSpinBox12().Name
+				Case SpinBox142.Name
+					Plot.DataSymShift = SpinBox142.Value
+				Case SpinBox123.Name
+					Plot.CensorSymShift = SpinBox123.Value
+				Case SpinBox12.Name
 					' Only group 0 of PlotLines(1) is edited here, for both the line shade and the
 					' CL shade.
-					Plot.PlotLines(1).PlotLineShade.Group(0).Transparency = GetSpinBox12().Value
-				Case GetSpinBox2().Name
-					Plot.PlotLines(1).CLShade.Group(0).Transparency = GetSpinBox2().Value
+					Plot.PlotLines(1).PlotLineShade.Group(0).Transparency = SpinBox12.Value
+				Case SpinBox2.Name
+					Plot.PlotLines(1).CLShade.Group(0).Transparency = SpinBox2.Value
 			End Select
 
 			' A redraw starts after every change once loaded, even when the sender's name matches

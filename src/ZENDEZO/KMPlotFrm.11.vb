@@ -16,81 +16,81 @@ Partial Public NotInheritable Class KMPlotFrm
                 ' The sender is identified by its control name. A name that matches no case leaves
                 ' Legend unchanged but still redraws.
                 Select Case CType(d, RadioButton).Name
-                    Case GetRadioButtonSlot28().Name
+                    Case RadioButtonSlot28.Name
                         ' Inside 0 is paired with positions 0–11 and 13–16; Inside 1 with 0–5, 7,
                         ' 10 and 12. Position numbers are read together with Inside.
                         Plot.Legend.Inside = 0
                         Plot.Legend.Position = 0
-                    Case GetRadioButtonSlot26().Name
+                    Case RadioButtonSlot26.Name
                         Plot.Legend.Inside = 0
                         Plot.Legend.Position = 1
-                    Case GetRadioButtonSlot24().Name
+                    Case RadioButtonSlot24.Name
                         Plot.Legend.Inside = 0
                         Plot.Legend.Position = 2
-                    Case GetRadioButtonSlot22().Name
+                    Case RadioButtonSlot22.Name
                         Plot.Legend.Inside = 0
                         Plot.Legend.Position = 3
-                    Case GetRadioButtonSlot20().Name
+                    Case RadioButtonSlot20.Name
                         Plot.Legend.Inside = 0
                         Plot.Legend.Position = 4
-                    Case GetRadioButtonSlot18().Name
+                    Case RadioButtonSlot18.Name
                         Plot.Legend.Inside = 0
                         Plot.Legend.Position = 5
-                    Case GetRadioButtonSlot10().Name
+                    Case RadioButtonSlot10.Name
                         Plot.Legend.Inside = 0
                         Plot.Legend.Position = 6
-                    Case GetRadioButtonSlot8().Name
+                    Case RadioButtonSlot8.Name
                         Plot.Legend.Inside = 0
                         Plot.Legend.Position = 7
-                    Case GetRadioButtonSlot6().Name
+                    Case RadioButtonSlot6.Name
                         Plot.Legend.Inside = 0
                         Plot.Legend.Position = 8
-                    Case GetRadioButtonSlot16().Name
+                    Case RadioButtonSlot16.Name
                         Plot.Legend.Inside = 0
                         Plot.Legend.Position = 9
-                    Case GetRadioButtonSlot14().Name
+                    Case RadioButtonSlot14.Name
                         Plot.Legend.Inside = 0
                         Plot.Legend.Position = 10
-                    Case GetRadioButtonSlot12().Name
+                    Case RadioButtonSlot12.Name
                         Plot.Legend.Inside = 0
                         Plot.Legend.Position = 11
-                    Case GetRadioButton4().Name
+                    Case RadioButton4.Name
                         Plot.Legend.Inside = 0
                         Plot.Legend.Position = 13
-                    Case GetRadioButton3().Name
+                    Case RadioButton3.Name
                         Plot.Legend.Inside = 0
                         Plot.Legend.Position = 14
-                    Case GetRadioButton2().Name
+                    Case RadioButton2.Name
                         Plot.Legend.Inside = 0
                         Plot.Legend.Position = 15
-                    Case GetRadioButton1().Name
+                    Case RadioButton1.Name
                         Plot.Legend.Inside = 0
                         Plot.Legend.Position = 16
-                    Case GetRadioButtonSlot4().Name
+                    Case RadioButtonSlot4.Name
                         Plot.Legend.Inside = 1
                         Plot.Legend.Position = 0
-                    Case GetRadioButtonSlot44().Name
+                    Case RadioButtonSlot44.Name
                         Plot.Legend.Inside = 1
                         Plot.Legend.Position = 1
-                    Case GetRadioButtonSlot42().Name
+                    Case RadioButtonSlot42.Name
                         Plot.Legend.Inside = 1
                         Plot.Legend.Position = 2
-                    Case GetRadioButtonSlot34().Name
+                    Case RadioButtonSlot34.Name
                         Plot.Legend.Inside = 1
                         Plot.Legend.Position = 3
-                    Case GetRadioButtonSlot32().Name
+                    Case RadioButtonSlot32.Name
                         Plot.Legend.Inside = 1
                         Plot.Legend.Position = 4
-                    Case GetRadioButtonSlot30().Name
+                    Case RadioButtonSlot30.Name
                         Plot.Legend.Inside = 1
                         Plot.Legend.Position = 5
-                    Case GetRadioButtonSlot40().Name
+                    Case RadioButtonSlot40.Name
                         Plot.Legend.Inside = 1
                         Plot.Legend.Position = 7
-                    Case GetRadioButtonSlot38().Name
+                    Case RadioButtonSlot38.Name
                         Plot.Legend.Inside = 1
                         Plot.Legend.Position = 12
-                    Case GetRadioButtonSlot36().Name
+                    Case RadioButtonSlot36.Name
                         Plot.Legend.Inside = 1
                         Plot.Legend.Position = 10
                 End Select
@@ -102,20 +102,20 @@ Partial Public NotInheritable Class KMPlotFrm
 
     ''' <summary>
     ''' Both scaling buttons raise this, so one switch can run it twice. Each run reads only
-    ''' GetRadioButtonSlot202, so both runs set the same state.
+    ''' RadioButtonSlot202, so both runs set the same state.
     ''' </summary>
     Private Sub CustomSurvivalProbRepositionEvent(d As Object, e As EventArgs)
         If _isLoaded Then
-            If CType(GetRadioButtonSlot202(), RadioButton).Checked Then
+            If CType(RadioButtonSlot202, RadioButton).Checked Then
                 Plot.Ex.Custom = 0
                 ' Set in both branches so the redraw recomputes the data limits whenever the
                 ' scaling mode flips.
                 _dataLimitsChanged = True
-                GetPanelSlot10().Enabled = False
+                PanelSlot10.Enabled = False
             Else
                 Plot.Ex.Custom = 1
                 _dataLimitsChanged = True
-                GetPanelSlot10().Enabled = True
+                PanelSlot10.Enabled = True
             End If
             StartBackgroundRedraw()
         End If

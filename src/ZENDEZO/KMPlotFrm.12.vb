@@ -45,12 +45,12 @@ Partial Public NotInheritable Class KMPlotFrm
         Dim CurCtrlObj As System.Windows.Forms.ComboBox = CType(sender, System.Windows.Forms.ComboBox)
         Dim CurName As String = CurCtrlObj.Name
 
-        If CurName = GetComboBox2.Name Then 'Line shade direction changed
-            Me.Plot.PlotLines(1).PlotLineShade.FillDirection = GetComboBox2.SelectedIndex
-        ElseIf CurName = GetComboBox35.Name Then 'Line shade direction changed
-            Me.Plot.PlotLines(2).PlotLineShade.FillDirection = GetComboBox35.SelectedIndex
-        ElseIf CurName = GetComboBox4.Name Then 'Line shade direction changed
-            Me.Plot.PlotLines(1).PlotLineShade.FillDirection = GetComboBox4.SelectedIndex
+        If CurName = ComboBox2.Name Then 'Line shade direction changed
+            Me.Plot.PlotLines(1).PlotLineShade.FillDirection = ComboBox2.SelectedIndex
+        ElseIf CurName = ComboBox35.Name Then 'Line shade direction changed
+            Me.Plot.PlotLines(2).PlotLineShade.FillDirection = ComboBox35.SelectedIndex
+        ElseIf CurName = ComboBox4.Name Then 'Line shade direction changed
+            Me.Plot.PlotLines(1).PlotLineShade.FillDirection = ComboBox4.SelectedIndex
         ElseIf CurName = ComboBoxSlot13.Name Then 'VGrp label color source changed
             Me.Plot.Legend.VLabColorSource = ComboBoxSlot13.SelectedIndex
         ElseIf CurName = ComboBoxSlot42.Name Then 'VGrp label width style source changed
@@ -64,50 +64,50 @@ Partial Public NotInheritable Class KMPlotFrm
             End If
         ElseIf CurName = ComboBoxSlot19.Name Then 'SLab label color source changed
             Me.Plot.Legend.SLabColorSource = ComboBoxSlot19.SelectedIndex
-        ElseIf CurName = GetScaleComboBox.Name Then  'Legend Item in active box changed
-            Me.Plot.Legend.ActiveOnlyIfMultiGroups = GetScaleComboBox.SelectedIndex
+        ElseIf CurName = ScaleComboBox.Name Then  'Legend Item in active box changed
+            Me.Plot.Legend.ActiveOnlyIfMultiGroups = ScaleComboBox.SelectedIndex
 
-        ElseIf CurName = GetComboBox62.Name Then 'Changed legend group label
+        ElseIf CurName = ComboBox62.Name Then 'Changed legend group label
             ' The map is read at SelectedIndex + 1, so list position 0 reads entry 1, and no
             ' selection (-1) reads entry 0.
             Dim ID As Integer = _groupIndexMap(GetCheckedList1.SelectedIndex + 1)
-            Me.Plot.Legend.TLab(ID).LabelOrder = Me.GetComboBox62.SelectedIndex
+            Me.Plot.Legend.TLab(ID).LabelOrder = ComboBox62.SelectedIndex
 
-        ElseIf CurName = GetComboBox27.Name Then  'Legend fill direction changed
-            Me.Plot.Legend.EntryDirection = GetComboBox27.SelectedIndex
-        ElseIf CurName = GetComboBox12.Name Then  'Legend num colums changed
-            Me.Plot.Legend.NumColumns = GetComboBox12.SelectedIndex
+        ElseIf CurName = ComboBox27.Name Then  'Legend fill direction changed
+            Me.Plot.Legend.EntryDirection = ComboBox27.SelectedIndex
+        ElseIf CurName = ComboBox12.Name Then  'Legend num colums changed
+            Me.Plot.Legend.NumColumns = ComboBox12.SelectedIndex
 
-        ElseIf CurName = GetComboBox34.Name Then 'GrpT label color source changed
-            Me.Plot.Legend.TLabColorSource = GetComboBox34.SelectedIndex
-        ElseIf CurName = GetComboBox25.Name Then 'GrpT label width style source changed
-            Me.Plot.Legend.TLabWidthSource = GetComboBox25.SelectedIndex
+        ElseIf CurName = ComboBox34.Name Then 'GrpT label color source changed
+            Me.Plot.Legend.TLabColorSource = ComboBox34.SelectedIndex
+        ElseIf CurName = ComboBox25.Name Then 'GrpT label width style source changed
+            Me.Plot.Legend.TLabWidthSource = ComboBox25.SelectedIndex
             If Me.Plot.Legend.TLabWidthSource = 0 Then 'Cannot edit width
                 PanelSlot02.Enabled = False
             Else 'Can change width
                 PanelSlot02.Enabled = True
             End If
-        ElseIf CurName = GetComboBox19.Name Then 'GrpG label color source changed
-            Me.Plot.Legend.GLabColorSource = GetComboBox19.SelectedIndex
+        ElseIf CurName = ComboBox19.Name Then 'GrpG label color source changed
+            Me.Plot.Legend.GLabColorSource = ComboBox19.SelectedIndex
 
-        ElseIf CurName = GetComboBoxSlot22.Name Then  'Table label format change
-            Me.Plot.AtRiskTable.TableContents = GetComboBoxSlot22.SelectedIndex
+        ElseIf CurName = ComboBoxSlot22.Name Then  'Table label format change
+            Me.Plot.AtRiskTable.TableContents = ComboBoxSlot22.SelectedIndex
 
-        ElseIf CurName = GetComboBoxSlot10.Name Then 'Changed fontcolor
-            Me.Plot.AtRiskTable.Table.GLabColorSource = GetComboBoxSlot10.SelectedIndex
-        ElseIf CurName = GetComboBoxSlot25.Name Then 'Add gvalue to group label
-            Me.Plot.AtRiskTable.GValueColorSource = GetComboBoxSlot25.SelectedIndex
+        ElseIf CurName = ComboBoxSlot10.Name Then 'Changed fontcolor
+            Me.Plot.AtRiskTable.Table.GLabColorSource = ComboBoxSlot10.SelectedIndex
+        ElseIf CurName = ComboBoxSlot25.Name Then 'Add gvalue to group label
+            Me.Plot.AtRiskTable.GValueColorSource = ComboBoxSlot25.SelectedIndex
 
-        ElseIf CurName = GetComboBoxSlot45.Name Then  'change Table line display type
+        ElseIf CurName = ComboBoxSlot45.Name Then  'change Table line display type
             ' With censor or data symbols present, the list index is stored directly as the line
             ' label type.
             If Me.Plot.HasCensorSyms Or Me.Plot.HasDataSyms Then 'Allow line display options
-                Me.Plot.AtRiskTable.GroupLineLabelType = GetComboBoxSlot45.SelectedIndex
+                Me.Plot.AtRiskTable.GroupLineLabelType = ComboBoxSlot45.SelectedIndex
             Else 'No line display options (Only symbol choice or none)
                 ' Without censor or data symbols, this combo holds a shorter list, so list
                 ' positions 0 to 4 map to line label types 0, 1, 4, 5 and 8. Any other index
                 ' leaves the current type unchanged.
-                Select Case GetComboBoxSlot45.SelectedIndex
+                Select Case ComboBoxSlot45.SelectedIndex
                     Case 0
                         Me.Plot.AtRiskTable.GroupLineLabelType = 0
                     Case 1
@@ -121,39 +121,39 @@ Partial Public NotInheritable Class KMPlotFrm
                 End Select
             End If
             UpdateAtRiskLineLabels()
-        ElseIf CurName = GetDropDownAtRiskTableShowGroups.Name Then 'Change legend item
-            Me.Plot.AtRiskTable.Table.ActiveOnlyIfMultiGroups = GetDropDownAtRiskTableShowGroups.SelectedIndex
-        ElseIf CurName = GetComboBoxSlot35.Name Then 'Change label width source
-            Me.Plot.AtRiskTable.Table.GLabWidthSource = GetComboBoxSlot35.SelectedIndex
+        ElseIf CurName = DropDownAtRiskTableShowGroups.Name Then 'Change legend item
+            Me.Plot.AtRiskTable.Table.ActiveOnlyIfMultiGroups = DropDownAtRiskTableShowGroups.SelectedIndex
+        ElseIf CurName = ComboBoxSlot35.Name Then 'Change label width source
+            Me.Plot.AtRiskTable.Table.GLabWidthSource = ComboBoxSlot35.SelectedIndex
             If Me.Plot.AtRiskTable.Table.GLabWidthSource = 0 Then 'Cannot edit width
-                GetPanelSlot502.Enabled = False
+                PanelSlot502.Enabled = False
             Else 'Can change width
-                GetPanelSlot502.Enabled = True
+                PanelSlot502.Enabled = True
             End If
 
-        ElseIf CurName = GetComboBoxSlot43.Name Then  'table label style change
-            Me.Plot.AtRiskTable.LineSymSource = CType(GetComboBoxSlot43.SelectedIndex, KMPlotFileModule.LegendSymbolSource)
+        ElseIf CurName = ComboBoxSlot43.Name Then  'table label style change
+            Me.Plot.AtRiskTable.LineSymSource = CType(ComboBoxSlot43.SelectedIndex, KMPlotFileModule.LegendSymbolSource)
             ' The symbol panel is disabled only when the source is LinearScale.
-            GetPanelSlot39.Enabled = Not (Me.Plot.AtRiskTable.LineSymSource = KMPlotFileModule.LegendSymbolSource.LinearScale)
+            PanelSlot39.Enabled = Not (Me.Plot.AtRiskTable.LineSymSource = KMPlotFileModule.LegendSymbolSource.LinearScale)
 
-        ElseIf CurName = GetComboBoxSlot41.Name Then 'Use actual size symbols
-            Me.Plot.AtRiskTable.Table.GLabUseActualSymSize = GetComboBoxSlot41.SelectedIndex
+        ElseIf CurName = ComboBoxSlot41.Name Then 'Use actual size symbols
+            Me.Plot.AtRiskTable.Table.GLabUseActualSymSize = ComboBoxSlot41.SelectedIndex
 
-        ElseIf CurName = GetComboBox24.Name Then 'GrpG label width style source changed
-            Me.Plot.Legend.GLabWidthSource = GetComboBox24.SelectedIndex
+        ElseIf CurName = ComboBox24.Name Then 'GrpG label width style source changed
+            Me.Plot.Legend.GLabWidthSource = ComboBox24.SelectedIndex
             If Me.Plot.Legend.GLabWidthSource = 0 Then 'Cannot edit width
-                GetPanel45.Enabled = False
+                Panel45.Enabled = False
             Else 'Can change width
-                GetPanel45.Enabled = True
+                Panel45.Enabled = True
             End If
 
-        ElseIf CurName = GetComboBox32.Name Then 'Legend label display changed
+        ElseIf CurName = ComboBox32.Name Then 'Legend label display changed
             If Me.Plot.HasCensorSyms Or Me.Plot.HasDataSyms Then 'Allow line display options
-                Me.Plot.Legend.GLabLineDisplayType = GetComboBox32.SelectedIndex
+                Me.Plot.Legend.GLabLineDisplayType = ComboBox32.SelectedIndex
             Else 'No line display options (Only symbol choice or none)
                 ' Same remapping for the legend: with no symbols, positions 0, 1 and 2 become
                 ' display types 0, 3 and 4.
-                Select Case GetComboBox32.SelectedIndex
+                Select Case ComboBox32.SelectedIndex
                     Case 0
                         Me.Plot.Legend.GLabLineDisplayType = 0
                     Case 1
@@ -168,31 +168,31 @@ Partial Public NotInheritable Class KMPlotFrm
             Select Case Me.Plot.Legend.GLabLineDisplayType
 
                 Case 0
-                    GetPanel16.Enabled = False
-                    GetPanel27.Enabled = True
+                    Panel16.Enabled = False
+                    Panel27.Enabled = True
                 Case 1
-                    GetPanel16.Enabled = True
-                    GetPanel27.Enabled = True
+                    Panel16.Enabled = True
+                    Panel27.Enabled = True
                 Case 2
-                    GetPanel16.Enabled = True
-                    GetPanel27.Enabled = False
+                    Panel16.Enabled = True
+                    Panel27.Enabled = False
                 Case 3, 4
-                    GetPanel16.Enabled = False
-                    GetPanel27.Enabled = False
+                    Panel16.Enabled = False
+                    Panel27.Enabled = False
             End Select
-        ElseIf CurName = GetComboBox54.Name Then 'Index changed on labels
-            Me.Plot.LegendLineSymSource = CType(GetComboBox54.SelectedIndex, KMPlotFileModule.LegendSymbolSource)
-            GetPanel4.Enabled = Not (Me.Plot.LegendLineSymSource = KMPlotFileModule.LegendSymbolSource.LinearScale)
-        ElseIf CurName = GetComboBox110.Name Then 'Use actual size symbols
-            Me.Plot.Legend.GLabUseActualSymSize = GetComboBox110.SelectedIndex
-        ElseIf CurName = GetComboBox53.Name Then 'Use actual size symbols
-            Me.Plot.Legend.SLabUseActualSymSize = GetComboBox53.SelectedIndex
-        ElseIf CurName = GetComboBox43.Name Then 'Square versus actual symbol in plot
-            Me.Plot.Legend.SLabDisplayAsSquares = GetComboBox43.SelectedIndex
-        ElseIf CurName = GetComboBox13.Name Then 'Legend vertical spacing
-            Me.Plot.Legend.VertSpacingType = GetComboBox13.SelectedIndex
-        ElseIf CurName = get_ComboBox2.Name Then 'Table vertical spacing
-            Me.Plot.AtRiskTable.Table.VertSpacingType = get_ComboBox2.SelectedIndex
+        ElseIf CurName = ComboBox54.Name Then 'Index changed on labels
+            Me.Plot.LegendLineSymSource = CType(ComboBox54.SelectedIndex, KMPlotFileModule.LegendSymbolSource)
+            Panel4.Enabled = Not (Me.Plot.LegendLineSymSource = KMPlotFileModule.LegendSymbolSource.LinearScale)
+        ElseIf CurName = ComboBox110.Name Then 'Use actual size symbols
+            Me.Plot.Legend.GLabUseActualSymSize = ComboBox110.SelectedIndex
+        ElseIf CurName = ComboBox53.Name Then 'Use actual size symbols
+            Me.Plot.Legend.SLabUseActualSymSize = ComboBox53.SelectedIndex
+        ElseIf CurName = ComboBox43.Name Then 'Square versus actual symbol in plot
+            Me.Plot.Legend.SLabDisplayAsSquares = ComboBox43.SelectedIndex
+        ElseIf CurName = ComboBox13.Name Then 'Legend vertical spacing
+            Me.Plot.Legend.VertSpacingType = ComboBox13.SelectedIndex
+        ElseIf CurName = ComboBox2.Name Then 'Table vertical spacing
+            Me.Plot.AtRiskTable.Table.VertSpacingType = ComboBox2.SelectedIndex
 
         ElseIf CurName = ComboBox2.Name Then 'Change log base (Prob -- cloglog)
             Me.Plot.Axis(2).LogBaseId = ComboBox2.SelectedIndex
@@ -208,12 +208,12 @@ Partial Public NotInheritable Class KMPlotFrm
             If CurName = ComboBox1.Name Then 'Change axis scale
                 ' ComboBox1 sets the scale of axis 0, and ComboBox4 sets axis 1.
                 ApplyAxisScale(0)
-            ElseIf GetComboBox1.Name = CurName Then 'Change log base
-                Me.Plot.Axis(0).LogBaseId = GetComboBox1.SelectedIndex
+            ElseIf ComboBox1.Name = CurName Then 'Change log base
+                Me.Plot.Axis(0).LogBaseId = ComboBox1.SelectedIndex
                 ' Axis 1 mirrors axis 0's log base.
                 Me.Plot.Axis(1).LogBaseId = Me.Plot.Axis(0).LogBaseId
-            ElseIf GetComboBox26.Name = CurName Then 'Change log format
-                Me.Plot.Axis(0).LogFormat = GetComboBox26.SelectedIndex
+            ElseIf ComboBox26.Name = CurName Then 'Change log format
+                Me.Plot.Axis(0).LogFormat = ComboBox26.SelectedIndex
                 ' Axis 1 mirrors axis 0's log format.
                 Me.Plot.Axis(1).LogFormat = Me.Plot.Axis(0).LogFormat
             ElseIf ComboBox4.Name = CurName Then 'Change axis scale

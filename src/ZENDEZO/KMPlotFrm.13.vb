@@ -94,43 +94,43 @@ Partial Public NotInheritable Class KMPlotFrm
     If S = GetSplitButton4().Name Then
       m = GetSplitButton4()
       PlotRenderer3.DrawLinePreview(N, m, Plot.PlotLines(1).PlotLine.Line)
-      SetSplitButton4(m)
+      SplitButton4 = m
     ElseIf S = GetSplitButton6().Name Then
       m = GetSplitButton6()
       PlotRenderer3.DrawLinePreview(N, m, Plot.PlotLines(1).CLLine.Line)
-      SetSplitButton6(m)
+      SplitButton6 = m
     ElseIf S = GetSplitButton12().Name Then
       m = GetSplitButton12()
       PlotRenderer3.DrawLinePreview(N, m, Plot.RefLineSingle.Line)
-      SetSplitButton12(m)
+      SplitButton12 = m
     ElseIf S = GetSplitButtonSlot05().Name Then
       m = GetSplitButtonSlot05()
       PlotRenderer3.DrawLinePreview(N, m, Plot.RefLineSingle.Line)
-      SetSplitButtonSlot05(m)
+      SplitButtonSlot05 = m
     ElseIf S = GetSplitButton14().Name Then
       m = GetSplitButton14()
       PlotRenderer3.DrawLinePreview(N, m, Plot.PD.BackgroundFrame)
-      SetSplitButton1(m)
+      SplitButton14 = m
     ElseIf S = GetSplitButton01().Name Then
       m = GetSplitButton01()
       PlotRenderer3.DrawLinePreview(N, m, Plot.Axis(0).Line)
-      SetSplitButton012(m)
+      SplitButton01 = m
     ElseIf S = GetSplitButton1().Name Then
       m = GetSplitButton1()
       PlotRenderer3.DrawLinePreview(N, m, Plot.Axis(1).Line)
-      SetSplitButton13(m)
+      SplitButton1 = m
     ElseIf S = GetSplitButton2().Name Then
       m = GetSplitButton2()
       PlotRenderer3.DrawLinePreview(N, m, Plot.Axis(2).Line)
-      SetSplitButton2(m)
+      SplitButton2 = m
     ElseIf S = GetSplitButton02().Name Then
       m = GetSplitButton02()
       PlotRenderer3.DrawLinePreview(N, m, Plot.Axis(3).Line)
-      SetSplitButton022(m)
+      SplitButton02 = m
     ElseIf S = GetSplitButtonSlot40().Name Then
       m = GetSplitButtonSlot40()
       PlotRenderer3.DrawLinePreview(N, m, Plot.AtRiskTable.Table.Frame)
-      SetSplitButtonSlot40(m)
+      SplitButtonSlot40 = m
     ElseIf S = SplitButton1.Name Then
       m = SplitButton1
       PlotRenderer3.DrawLinePreview(N, m, Plot.Legend.Frame)
@@ -138,47 +138,47 @@ Partial Public NotInheritable Class KMPlotFrm
     ElseIf S = GetSplitButton06().Name Then
       m = GetSplitButton06()
       PlotRenderer3.DrawLinePreview(N, m, Plot.Axis(0).GridMajor.Line)
-      SetSplitButton06(m)
+      SplitButton06 = m
       ' Axis(1) gets a clone of Axis(0)'s major grid line, so the two axes share one grid style
       ' while this button edits only Axis(0).
       Plot.Axis(1).GridMajor.Line = CType(Plot.Axis(0).GridMajor.Line.Clone(), LegendStructures.LineGroupsStructure)
     ElseIf S = GetSplitButton05().Name Then
       m = GetSplitButton05()
       PlotRenderer3.DrawLinePreview(N, m, Plot.Axis(0).GridMinor.Line)
-      SetSplitButton05(m)
+      SplitButton05 = m
       Plot.Axis(1).GridMinor.Line = CType(Plot.Axis(0).GridMinor.Line.Clone(), LegendStructures.LineGroupsStructure)
     ElseIf S = GetSplitButton10().Name Then
       m = GetSplitButton10()
       PlotRenderer3.DrawLinePreview(N, m, Plot.Axis(3).GridMajor.Line)
-      SetSplitButton10(m)
+      SplitButton10 = m
       ' The same applies to Axis(3) and Axis(2): Axis(3) is edited and Axis(2) receives a clone.
       Plot.Axis(2).GridMajor.Line = CType(Plot.Axis(3).GridMajor.Line.Clone(), LegendStructures.LineGroupsStructure)
     ElseIf S = GetSplitButton09().Name Then
       m = GetSplitButton09()
       PlotRenderer3.DrawLinePreview(N, m, Plot.Axis(3).GridMinor.Line)
-      SetSplitButton09(m)
+      SplitButton09 = m
       Plot.Axis(2).GridMinor.Line = CType(Plot.Axis(3).GridMinor.Line.Clone(), LegendStructures.LineGroupsStructure)
     ElseIf S = GetSplitButton04().Name Then
       m = GetSplitButton04()
       PlotRenderer3.DrawLinePreview(N, m, Plot.GridLine1(1).Line)
-      SetSplitButton04(m)
+      SplitButton04 = m
     ElseIf S = GetSplitButton03().Name Then
       m = GetSplitButton03()
       PlotRenderer3.DrawLinePreview(N, m, Plot.GridLine2(1).Line)
-      SetSplitButton03(m)
+      SplitButton03 = m
     ElseIf S = GetSplitButton08().Name Then
       m = GetSplitButton08()
       PlotRenderer3.DrawLinePreview(N, m, Plot.GridLine1(0).Line)
-      SetSplitButton08(m)
+      SplitButton08 = m
     ElseIf S = GetSplitButton07().Name Then
       m = GetSplitButton07()
       PlotRenderer3.DrawLinePreview(N, m, Plot.GridLine2(0).Line)
-      SetSplitButton07(m)
+      SplitButton07 = m
     ElseIf S = GetSplitButtonSlot72().Name Then
       m = GetSplitButtonSlot72()
       ' The checked-list index is shifted by one, so its first entry maps to Plot.Line(1).
       PlotRenderer3.DrawLinePreview(N, m, Plot.Line(GetCheckedList5().SelectedIndex + 1).Line)
-      SetSplitButtonSlot73(m)
+      SplitButtonSlot72 = m
     End If
     ' The redraw runs after every click, even when no branch matched the sender.
     StartBackgroundRedraw()

@@ -27,18 +27,18 @@ Partial Public NotInheritable Class KMPlotFrm
                 _indexB = 300
                 ' The dialog caption combines the check box's current text with a string-table
                 ' suffix, so it follows any relabelling of that check box.
-                CB = GetCheckBox54().Text & StringTable.ReadString(55239)
+                CB = CheckBox54.Text & StringTable.ReadString(55239)
                 Btn = GetSplitButton12()
                 AxisHelper.ShowLineStyleDialog(CB, Btn, Plot.RefLineSingle.Line, _
                     Plot.RefLineSingle.LineAddEnds, FormType)
-                SetSplitButton12(CType(Btn, SplitButton))
+                SplitButton12 = CType(Btn, SplitButton)
             Case GetSplitButtonSlot05().Name
                 _indexB = 300
-                CB = GetCheckBoxSlot07().Text & StringTable.ReadString(55239)
+                CB = CheckBoxSlot07.Text & StringTable.ReadString(55239)
                 Btn = GetSplitButtonSlot05()
                 AxisHelper.ShowLineStyleDialog(CB, Btn, Plot.RefLineSingle.Line, _
                     Plot.RefLineSingle.LineAddEnds, FormType)
-                SetSplitButtonSlot05(CType(Btn, SplitButton))
+                SplitButtonSlot05 = CType(Btn, SplitButton)
 
                 'Kaplan-Meier Plot Line
             Case GetSplitButton4().Name
@@ -49,14 +49,14 @@ Partial Public NotInheritable Class KMPlotFrm
                 ' here.
                 AxisHelper.ShowLineStyleDialog(CB, Btn, Plot.PlotLines(1).PlotLine.Line, _
                     Plot.PlotLines(1).PlotLine.LineAddEnds, FormType)
-                SetSplitButton4(CType(Btn, SplitButton))
+                SplitButton4 = CType(Btn, SplitButton)
             Case GetSplitButton6().Name
                 _indexB = 591
                 CB = StringTable.ReadString(221023)
                 Btn = GetSplitButton6()
                 AxisHelper.ShowLineStyleDialog(CB, Btn, Plot.PlotLines(1).CLLine.Line, _
                     Plot.PlotLines(1).CLLine.LineAddEnds, FormType)
-                SetSplitButton6(CType(Btn, SplitButton))
+                SplitButton6 = CType(Btn, SplitButton)
 
                 'Axis Line
             Case GetSplitButton01().Name
@@ -65,28 +65,28 @@ Partial Public NotInheritable Class KMPlotFrm
                 Btn = GetSplitButton01()
                 AxisHelper.ShowLineStyleDialog(CB, Btn, Plot.Axis(0).Line, _
                     Plot.Axis(0).LineAddEnds, FormType)
-                SetSplitButton012(CType(Btn, SplitButton))
+                SplitButton01 = CType(Btn, SplitButton)
             Case GetSplitButton1().Name
                 _indexB = 302
                 CB = StringTable.ReadString(55297)
                 Btn = GetSplitButton1()
                 AxisHelper.ShowLineStyleDialog(CB, Btn, Plot.Axis(1).Line, _
                     Plot.Axis(1).LineAddEnds, FormType)
-                SetSplitButton13(CType(Btn, SplitButton))
+                SplitButton1 = CType(Btn, SplitButton)
             Case GetSplitButton2().Name
                 _indexB = 303
                 CB = StringTable.ReadString(55342)
                 Btn = GetSplitButton2()
                 AxisHelper.ShowLineStyleDialog(CB, Btn, Plot.Axis(2).Line, _
                     Plot.Axis(2).LineAddEnds, FormType)
-                SetSplitButton2(CType(Btn, SplitButton))
+                SplitButton2 = CType(Btn, SplitButton)
             Case GetSplitButton02().Name
                 _indexB = 304
                 CB = StringTable.ReadString(55383)
                 Btn = GetSplitButton02()
                 AxisHelper.ShowLineStyleDialog(CB, Btn, Plot.Axis(3).Line, _
                     Plot.Axis(3).LineAddEnds, FormType)
-                SetSplitButton022(CType(Btn, SplitButton))
+                SplitButton02 = CType(Btn, SplitButton)
 
                 'Gridline Line
             Case GetSplitButton06().Name
@@ -95,7 +95,7 @@ Partial Public NotInheritable Class KMPlotFrm
                 Btn = GetSplitButton06()
                 AxisHelper.ShowLineStyleDialog(CB, Btn, Plot.Axis(0).GridMajor.Line, _
                     Plot.Axis(0).GridMajor.LineAddEnds, FormType)
-                SetSplitButton06(CType(Btn, SplitButton))
+                SplitButton06 = CType(Btn, SplitButton)
                 ' Copy the edited major gridline style of Axis(0) to Axis(1) so both share one
                 ' look. Clone gives Axis(1) its own copy, so a later edit to one axis does not
                 ' change the other through a shared object.
@@ -106,7 +106,7 @@ Partial Public NotInheritable Class KMPlotFrm
                 Btn = GetSplitButton05()
                 AxisHelper.ShowLineStyleDialog(CB, Btn, Plot.Axis(0).GridMinor.Line, _
                     Plot.Axis(0).GridMinor.LineAddEnds, FormType)
-                SetSplitButton05(CType(Btn, SplitButton))
+                SplitButton05 = CType(Btn, SplitButton)
                 ' The minor gridline style of Axis(1) follows Axis(0) in the same way, as a
                 ' separate cloned copy.
                 Plot.Axis(1).GridMinor.Line = Plot.Axis(0).GridMinor.Line.Clone
@@ -116,21 +116,21 @@ Partial Public NotInheritable Class KMPlotFrm
                 Btn = GetSplitButton04()
                 AxisHelper.ShowLineStyleDialog(CB, Btn, Plot.GridLine1(1).Line, _
                     Plot.GridLine1(1).LineAddEnds, FormType)
-                SetSplitButton04(CType(Btn, SplitButton))
+                SplitButton04 = CType(Btn, SplitButton)
             Case GetSplitButton03().Name
                 _indexB = 310
                 CB = StringTable.ReadString(55635)
                 Btn = GetSplitButton03()
                 AxisHelper.ShowLineStyleDialog(CB, Btn, Plot.GridLine2(1).Line, _
                     Plot.GridLine2(1).LineAddEnds, FormType)
-                SetSplitButton03(CType(Btn, SplitButton))
+                SplitButton03 = CType(Btn, SplitButton)
             Case GetSplitButton10().Name
                 _indexB = 307
                 CB = StringTable.ReadString(55702)
                 Btn = GetSplitButton10()
                 AxisHelper.ShowLineStyleDialog(CB, Btn, Plot.Axis(3).GridMajor.Line, _
                     Plot.Axis(3).GridMajor.LineAddEnds, FormType)
-                SetSplitButton10(CType(Btn, SplitButton))
+                SplitButton10 = CType(Btn, SplitButton)
                 ' Here the direction is reversed: Axis(3) is the one edited and Axis(2) receives a
                 ' clone of its major gridline style.
                 Plot.Axis(2).GridMajor.Line = Plot.Axis(3).GridMajor.Line.Clone
@@ -140,7 +140,7 @@ Partial Public NotInheritable Class KMPlotFrm
                 Btn = GetSplitButton09()
                 AxisHelper.ShowLineStyleDialog(CB, Btn, Plot.Axis(3).GridMinor.Line, _
                     Plot.Axis(3).GridMinor.LineAddEnds, FormType)
-                SetSplitButton09(CType(Btn, SplitButton))
+                SplitButton09 = CType(Btn, SplitButton)
                 ' The minor gridline style of Axis(2) is cloned from Axis(3), matching the major
                 ' gridline step above.
                 Plot.Axis(2).GridMinor.Line = Plot.Axis(3).GridMinor.Line.Clone
@@ -150,14 +150,14 @@ Partial Public NotInheritable Class KMPlotFrm
                 Btn = GetSplitButton08()
                 AxisHelper.ShowLineStyleDialog(CB, Btn, Plot.GridLine1(0).Line, _
                     Plot.GridLine1(0).LineAddEnds, FormType)
-                SetSplitButton08(CType(Btn, SplitButton))
+                SplitButton08 = CType(Btn, SplitButton)
             Case GetSplitButton07().Name
                 _indexB = 312
                 CB = StringTable.ReadString(55840)
                 Btn = GetSplitButton07()
                 AxisHelper.ShowLineStyleDialog(CB, Btn, Plot.GridLine2(0).Line, _
                     Plot.GridLine2(0).LineAddEnds, FormType)
-                SetSplitButton07(CType(Btn, SplitButton))
+                SplitButton07 = CType(Btn, SplitButton)
 
                 'PD
             Case GetSplitButton14().Name
@@ -166,16 +166,16 @@ Partial Public NotInheritable Class KMPlotFrm
                 Btn = GetSplitButton14()
                 AxisHelper.ShowLineStyleDialog(CB, Btn, Plot.PD.BackgroundFrame, _
                     Plot.PD.BackgroundFrameAddEnds, FormType)
-                SetSplitButton1(CType(Btn, SplitButton))
+                SplitButton14 = CType(Btn, SplitButton)
 
                 'Legend
-            Case get_SplitButton1().Name
+            Case SplitButton1.Name
                 _indexB = 319
                 CB = StringTable.ReadString(55964)
-                Btn = get_SplitButton1()
+                Btn = SplitButton1
                 AxisHelper.ShowLineStyleDialog(CB, Btn, Plot.Legend.Frame, _
                     Plot.Legend.FrameAddEnds, FormType)
-                set_SplitButton1(CType(Btn, SplitButton))
+                SplitButton1 = CType(Btn, SplitButton)
 
                 'LineLines
             Case GetSplitButtonSlot72().Name
@@ -189,7 +189,7 @@ Partial Public NotInheritable Class KMPlotFrm
                 Btn = GetSplitButtonSlot72()
                 AxisHelper.ShowLineStyleDialog(CB, Btn, Plot.Line(Index).Line, _
                     Plot.Line(Index).LineAddEnds, FormType)
-                SetSplitButtonSlot73(CType(Btn, SplitButton))
+                SplitButtonSlot72 = CType(Btn, SplitButton)
 
                 'AtRisk Table
             Case GetSplitButtonSlot40().Name
@@ -198,7 +198,7 @@ Partial Public NotInheritable Class KMPlotFrm
                 Btn = GetSplitButtonSlot40()
                 AxisHelper.ShowLineStyleDialog(CB, Btn, Plot.AtRiskTable.Table.Frame, _
                     Plot.AtRiskTable.Table.FrameAddEnds, FormType)
-                SetSplitButtonSlot40(CType(Btn, SplitButton))
+                SplitButtonSlot40 = CType(Btn, SplitButton)
 
         End Select
 
@@ -227,27 +227,27 @@ Partial Public NotInheritable Class KMPlotFrm
             Case GetSplitButton3().Name
                 Btn = GetSplitButton3()
                 PlotRenderer3.UpdateSplitButtonImage(1, Index, Btn, Plot.PlotLines(1).PlotLineShade.Group(0).Fill)
-                SetSplitButton3(Btn)
+                SplitButton3 = Btn
             Case GetSplitButton5().Name
                 Btn = GetSplitButton5()
                 PlotRenderer3.UpdateSplitButtonImage(1, Index, Btn, Plot.PlotLines(1).CLShade.Group(0).Fill)
-                SetSplitButton5(Btn)
+                SplitButton5 = Btn
             Case GetSplitButton022().Name
                 Btn = GetSplitButton022()
                 PlotRenderer3.UpdateSplitButtonImage(1, Index, Btn, Plot.PD.BackgroundFill)
-                SetSplitButton02(Btn)
+                SplitButton022 = Btn
             Case GetSplitButton012().Name
                 Btn = GetSplitButton012()
                 PlotRenderer3.UpdateSplitButtonImage(1, Index, Btn, Plot.PD.InteriorFill)
-                SetSplitButton01(Btn)
-            Case get_SplitButton2().Name
-                Btn = get_SplitButton2()
+                SplitButton012 = Btn
+            Case SplitButton2.Name
+                Btn = SplitButton2
                 PlotRenderer3.UpdateSplitButtonImage(1, Index, Btn, Plot.Legend.Fill)
-                set_SplitButton2(Btn)
+                SplitButton2 = Btn
             Case GetSplitButtonSlot42().Name
                 Btn = GetSplitButtonSlot42()
                 PlotRenderer3.UpdateSplitButtonImage(1, Index, Btn, Plot.AtRiskTable.Table.Fill)
-                SetSplitButtonSlot42(Btn)
+                SplitButtonSlot42 = Btn
         End Select
 
         ' The preview is redrawn after every selection change, including when the sender's Name
@@ -264,32 +264,32 @@ Partial Public NotInheritable Class KMPlotFrm
                 _indexB = 592
                 Btn = GetSplitButton3()
                 PlotRenderer3.EditFill(Btn, Plot.PlotLines(1).PlotLineShade.Group(0).Fill, FormType)
-                SetSplitButton3(CType(Btn, SplitButton))
+                SplitButton3 = CType(Btn, SplitButton)
             Case GetSplitButton5().Name
                 _indexB = 593
                 Btn = GetSplitButton5()
                 PlotRenderer3.EditFill(Btn, Plot.PlotLines(1).CLShade.Group(0).Fill, FormType)
-                SetSplitButton5(CType(Btn, SplitButton))
+                SplitButton5 = CType(Btn, SplitButton)
             Case GetSplitButton022().Name
                 _indexB = 44
                 Btn = GetSplitButton022()
                 PlotRenderer3.EditFill(Btn, Plot.PD.BackgroundFill, FormType)
-                SetSplitButton02(CType(Btn, SplitButton))
+                SplitButton022 = CType(Btn, SplitButton)
             Case GetSplitButton012().Name
                 _indexB = 45
                 Btn = GetSplitButton012()
                 PlotRenderer3.EditFill(Btn, Plot.PD.InteriorFill, FormType)
-                SetSplitButton01(CType(Btn, SplitButton))
-            Case get_SplitButton2().Name
+                SplitButton012 = CType(Btn, SplitButton)
+            Case SplitButton2.Name
                 _indexB = 43
-                Btn = get_SplitButton2()
+                Btn = SplitButton2
                 PlotRenderer3.EditFill(Btn, Plot.Legend.Fill, FormType)
-                set_SplitButton2(CType(Btn, SplitButton))
+                SplitButton2 = CType(Btn, SplitButton)
             Case GetSplitButtonSlot42().Name
                 _indexB = 123
                 Btn = GetSplitButtonSlot42()
                 PlotRenderer3.EditFill(Btn, Plot.AtRiskTable.Table.Fill, FormType)
-                SetSplitButtonSlot42(CType(Btn, SplitButton))
+                SplitButtonSlot42 = CType(Btn, SplitButton)
         End Select
         ' The redraw runs after the fill editor returns, whichever Case matched.
         StartBackgroundRedraw()

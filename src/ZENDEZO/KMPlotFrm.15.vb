@@ -25,7 +25,7 @@ Partial Public NotInheritable Class KMPlotFrm
                 PlotFormFactory.DrawSymbolImage(3, Plot.DataSymbols.Group(1), GetSplitButton22().Image)
             Case GetSplitButton13().Name
                 ' Gr is 0 when no group is selected.
-                Gr = GetCheckedList6().SelectedIndex + 1
+                Gr = CheckedList6.SelectedIndex + 1
                 AxisHelper.LoadSymbolStructureByIndex(LoopC, Plot.ExtraSymbols.Group(Gr))
                 PlotFormFactory.DrawSymbolImage(3, Plot.ExtraSymbols.Group(Gr), GetSplitButton13().Image)
         End Select
@@ -45,7 +45,7 @@ Partial Public NotInheritable Class KMPlotFrm
                 PlotRenderer3.EditSymbol(Plot.DataSymbols.Group(1), StringTable.ReadString(221143), FormType)
                 PlotFormFactory.DrawSymbolImage(3, Plot.DataSymbols.Group(1), GetSplitButton22().Image)
             Case GetSplitButton13().Name
-                Gr = GetCheckedList6().SelectedIndex + 1
+                Gr = CheckedList6.SelectedIndex + 1
                 _indexB = 46
                 _plotCountA = Gr
                 PlotRenderer3.EditSymbol(Plot.ExtraSymbols.Group(Gr), StringTable.ReadString(56079) + Gr.ToString, FormType)
@@ -102,52 +102,52 @@ Partial Public NotInheritable Class KMPlotFrm
                 ' Any non-zero flag shows as checked, but Show is written back only as 0 or 1.
                 ' Assigning Checked raises CheckedChanged when the value differs.
                 If .CustomFont = 0 Then
-                    GetCheckBox24().Checked = False
+                    CheckBox24.Checked = False
                 Else
-                    GetCheckBox24().Checked = True
+                    CheckBox24.Checked = True
                 End If
                 If .CustomLabel = 0 Then
-                    GetCheckBox15().Checked = False
+                    CheckBox15.Checked = False
                 Else
-                    GetCheckBox15().Checked = True
+                    CheckBox15.Checked = True
                 End If
                 If .CustomLayout = 0 Then
-                    GetCheckBox34().Checked = False
+                    CheckBox34.Checked = False
                 Else
-                    GetCheckBox34().Checked = True
+                    CheckBox34.Checked = True
                 End If
                 If .CustomTitle = 0 Then
-                    GetCheckBox9().Checked = False
+                    CheckBox9.Checked = False
                 Else
-                    GetCheckBox9().Checked = True
+                    CheckBox9.Checked = True
                 End If
                 If .CustomWidth = 0 Then
-                    GetCheckBox51().Checked = False
+                    CheckBox51.Checked = False
                 Else
-                    GetCheckBox51().Checked = True
+                    CheckBox51.Checked = True
                 End If
                 If .CustomLength = 0 Then
-                    GetCheckBox53().Checked = False
+                    CheckBox53.Checked = False
                 Else
-                    GetCheckBox53().Checked = True
+                    CheckBox53.Checked = True
                 End If
                 If .NewColumn = 0 Then
-                    GetCheckBox13().Checked = False
+                    CheckBox13.Checked = False
                 Else
-                    GetCheckBox13().Checked = True
+                    CheckBox13.Checked = True
                 End If
                 If .ShowVertSpace = 0 Then
-                    GetCheckBox5().Checked = False
+                    checkBox5.Checked = False
                 Else
-                    GetCheckBox5().Checked = True
+                    checkBox5.Checked = True
                 End If
-                GetTextBox32().Text = .TxT.Text
-                GetTextBox22().Text = .Title.Text
+                TextBox32.Text = .TxT.Text
+                TextBox22.Text = .Title.Text
                 ' NumericUpDown.Value throws if the stored value is outside the box's Minimum and
                 ' Maximum.
-                GetSpinBox50().Value = .Width
-                GetSpinBox52().Value = .Length
-                GetSpinBox1().Value = .VerticalSpace
+                SpinBox50.Value = .Width
+                SpinBox52.Value = .Length
+                SpinBox1.Value = .VerticalSpace
             End With
         End If
     End Sub
@@ -163,20 +163,20 @@ Partial Public NotInheritable Class KMPlotFrm
         With Plot.Line(LoopC + 1)
             If Not (Bl) Then
                 .Active = 0
-                GetPanelSlot56().Enabled = False
+                PanelSlot56.Enabled = False
             Else
                 .Active = 1
-                GetPanelSlot56().Enabled = True
+                PanelSlot56.Enabled = True
             End If
-            GetTextBoxSlot70().Text = .X1
-            GetTextBoxSlot62().Text = .X2
-            GetTextBoxSlot66().Text = .Y1
-            GetTextBoxSlot58().Text = .Y2
+            TextBoxSlot70.Text = .X1
+            TextBoxSlot62.Text = .X2
+            TextBoxSlot66.Text = .Y1
+            TextBoxSlot58.Text = .Y2
             ' The button is fetched, redrawn with the line style, then stored back through the
             ' setter.
             LineSplit = GetSplitButtonSlot72()
             PlotRenderer3.DrawLinePreview(0, LineSplit, .Line)
-            SetSplitButtonSlot73(LineSplit)
+            SplitButtonSlot72 = LineSplit
         End With
     End Sub
 
@@ -188,18 +188,18 @@ Partial Public NotInheritable Class KMPlotFrm
                 Comm = GetCheckedList7().SelectedIndex + 1
                 ' Active only sets the panel here and is not changed.
                 If .Comments(Comm).Active = 0 Then
-                    GetPanelSlot94().Enabled = False
+                    PanelSlot94.Enabled = False
                 Else
-                    GetPanelSlot94().Enabled = True
+                    PanelSlot94.Enabled = True
                 End If
-                GetTextBoxSlot98().Text = .Comments(Comm).Text
+                TextBoxSlot98.Text = .Comments(Comm).Text
                 ' Location, rotation and shifts are kept per layout type, so the boxes show the
                 ' values for the comment's current LayType.
-                GetTextBoxSlot102().Text = .Comments(Comm).LocationV(.Comments(Comm).LayType)
-                GetTextBoxSlot100().Text = .Comments(Comm).LocationH(.Comments(Comm).LayType)
-                GetSpinBoxSlot104().Value = .Comments(Comm).Rotation(.Comments(Comm).LayType)
-                GetSpinBoxSlot108().Value = .Comments(Comm).ShiftV(.Comments(Comm).LayType)
-                GetSpinBox22().Value = .Comments(Comm).ShiftH(.Comments(Comm).LayType)
+                TextBoxSlot102.Text = .Comments(Comm).LocationV(.Comments(Comm).LayType)
+                TextBoxSlot100.Text = .Comments(Comm).LocationH(.Comments(Comm).LayType)
+                SpinBoxSlot104.Value = .Comments(Comm).Rotation(.Comments(Comm).LayType)
+                SpinBoxSlot108.Value = .Comments(Comm).ShiftV(.Comments(Comm).LayType)
+                SpinBox22.Value = .Comments(Comm).ShiftH(.Comments(Comm).LayType)
                 StartBackgroundRedraw()
             End With
         End If
@@ -237,62 +237,62 @@ Partial Public NotInheritable Class KMPlotFrm
                 If Not (Bl) Then
                     .Show = 0
                     PanelSlot09().Enabled = False
-                    GetPanel32().Enabled = False
+                    Panel32.Enabled = False
                 Else
                     .Show = 1
                     PanelSlot09().Enabled = True
-                    GetPanel32().Enabled = True
+                    Panel32.Enabled = True
                 End If
                 If .ShowByGroups = 0 Then
-                    GetCheckBox1().Checked = False
+                    CheckBox1.Checked = False
                 Else
-                    GetCheckBox1().Checked = True
+                    CheckBox1.Checked = True
                 End If
                 If .CustomFont = 0 Then
-                    GetCheckBox55().Checked = False
+                    CheckBox55.Checked = False
                 Else
-                    GetCheckBox55().Checked = True
+                    CheckBox55.Checked = True
                 End If
                 If .CustomLayout = 0 Then
-                    GetCheckBox45().Checked = False
+                    CheckBox45.Checked = False
                 Else
-                    GetCheckBox45().Checked = True
+                    CheckBox45.Checked = True
                 End If
                 If .CustomTitle = 0 Then
-                    GetCheckBox102().Checked = False
+                    CheckBox102.Checked = False
                 Else
-                    GetCheckBox102().Checked = True
+                    CheckBox102.Checked = True
                 End If
                 If .CustomWidth = 0 Then
-                    GetCheckBox72().Checked = False
+                    CheckBox72.Checked = False
                 Else
-                    GetCheckBox72().Checked = True
+                    CheckBox72.Checked = True
                 End If
                 If .CustomLength = 0 Then
-                    GetCheckBox64().Checked = False
+                    CheckBox64.Checked = False
                 Else
-                    GetCheckBox64().Checked = True
+                    CheckBox64.Checked = True
                 End If
                 ' LabelOrder must be -1 or a valid item index of the combo, or the assignment
                 ' throws.
-                GetComboBox62().SelectedIndex = .LabelOrder
-                GetTextBox12().Text = .CombiningText
+                ComboBox62.SelectedIndex = .LabelOrder
+                TextBox12.Text = .CombiningText
                 If .NewColumn = 0 Then
-                    GetCheckBox44().Checked = False
+                    CheckBox44.Checked = False
                 Else
-                    GetCheckBox44().Checked = True
+                    CheckBox44.Checked = True
                 End If
                 If .ShowVertSpace = 0 Then
-                    GetCheckBox62().Checked = False
+                    CheckBox62.Checked = False
                 Else
-                    GetCheckBox62().Checked = True
+                    CheckBox62.Checked = True
                 End If
-                GetTextBox3().Text = .Title.Text
+                TextBox3.Text = .Title.Text
                 ' This is set after the refill, so the box ends up showing the stored label text.
                 ComboBoxSlot03().Text = .TxT.Text
-                GetSpinBox43().Value = .Width
-                GetSpinBox5().Value = .Length
-                GetSpinBox23().Value = .VerticalSpace
+                SpinBox43.Value = .Width
+                SpinBox5.Value = .Length
+                SpinBox23.Value = .VerticalSpace
             End With
             StartBackgroundRedraw()
         End If
@@ -310,33 +310,33 @@ Partial Public NotInheritable Class KMPlotFrm
             With Plot.AtRiskTable.Table.GLab(LoopG)
                 If Not (Bl) Then
                     .Show = 0
-                    get_Panel82().Enabled = False
+                    Panel82.Enabled = False
                 Else
                     .Show = 1
-                    get_Panel82().Enabled = True
+                    Panel82.Enabled = True
                 End If
                 If .CustomFont = 0 Then
-                    GetCheckBoxSlot05().Checked = False
+                    CheckBoxSlot05.Checked = False
                 Else
-                    GetCheckBoxSlot05().Checked = True
+                    CheckBoxSlot05.Checked = True
                 End If
                 If .CustomLabel = 0 Then
-                    GetCheckBoxSlot03().Checked = False
+                    CheckBoxSlot03.Checked = False
                 Else
-                    GetCheckBoxSlot03().Checked = True
+                    CheckBoxSlot03.Checked = True
                 End If
                 If .CustomLayout = 0 Then
-                    GetCheckBoxSlot04().Checked = False
+                    CheckBoxSlot04.Checked = False
                 Else
-                    GetCheckBoxSlot04().Checked = True
+                    CheckBoxSlot04.Checked = True
                 End If
-                GetTextBoxSlot02().Text = .TxT.Text
+                TextBoxSlot02.Text = .TxT.Text
             End With
             With Plot.AtRiskTable.GValues(LoopG)
                 If .CustomLayout = 0 Then
-                    GetCheckBoxSlot15().Checked = False
+                    CheckBoxSlot15.Checked = False
                 Else
-                    GetCheckBoxSlot15().Checked = True
+                    CheckBoxSlot15.Checked = True
                 End If
             End With
         End If
@@ -374,9 +374,9 @@ Partial Public NotInheritable Class KMPlotFrm
                     CheckBoxSlot32().Checked = True
                 End If
                 If .CustomTitle = 0 Then
-                    GetCheckBox112().Checked = False
+                    CheckBox112.Checked = False
                 Else
-                    GetCheckBox112().Checked = True
+                    CheckBox112.Checked = True
                 End If
                 If .CustomWidth = 0 Then
                     CheckBoxSlot31().Checked = False
@@ -389,20 +389,20 @@ Partial Public NotInheritable Class KMPlotFrm
                     CheckBoxSlot30().Checked = True
                 End If
                 If .NewColumn = 0 Then
-                    GetCheckBox33().Checked = False
+                    CheckBox33.Checked = False
                 Else
-                    GetCheckBox33().Checked = True
+                    CheckBox33.Checked = True
                 End If
                 If .ShowVertSpace = 0 Then
-                    GetCheckBox7().Checked = False
+                    CheckBox7.Checked = False
                 Else
-                    GetCheckBox7().Checked = True
+                    CheckBox7.Checked = True
                 End If
                 TextBoxSlot54().Text = .TxT.Text
-                GetTextBox4().Text = .Title.Text
+                TextBox4.Text = .Title.Text
                 SpinBoxSlot26().Value = .Width
                 SpinBoxSlot25().Value = .Length
-                GetSpinBox33().Value = .VerticalSpace
+                SpinBox33.Value = .VerticalSpace
             End With
         End If
     End Sub

@@ -41,9 +41,9 @@ Partial Public NotInheritable Class KMPlotFrm
                     CheckBox1().Checked = True
                 End If
                 If .CustomSize = 0 Then
-                    GetCheckBox63().Checked = False
+                    CheckBox63.Checked = False
                 Else
-                    GetCheckBox63().Checked = True
+                    CheckBox63.Checked = True
                 End If
                 TextBoxSlot55().Text = .TxT.Text
                 TextBox1().Text = .Title.Text
@@ -56,16 +56,16 @@ Partial Public NotInheritable Class KMPlotFrm
                     GetSpinBox11().Value = .SymbolSize
                 End If
                 If .NewColumn = 0 Then
-                    GetCheckBox42().Checked = False
+                    CheckBox42.Checked = False
                 Else
-                    GetCheckBox42().Checked = True
+                    CheckBox42.Checked = True
                 End If
                 If .ShowVertSpace = 0 Then
-                    GetCheckBox8().Checked = False
+                    CheckBox8.Checked = False
                 Else
-                    GetCheckBox8().Checked = True
+                    CheckBox8.Checked = True
                 End If
-                GetSpinBox4().Value = .VerticalSpace
+                SpinBox4.Value = .VerticalSpace
                 'refreshes the form every time.
                 If Not _isFlagD Then
                     ApplyLegendSymbols()
@@ -78,15 +78,15 @@ Partial Public NotInheritable Class KMPlotFrm
 	Private Sub ExtraSymbolSelected(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim symindex As Integer
         ' The list is 0-based and Ref is 1-based, so list item 0 is Ref(1).
-        symindex = GetCheckedList6().SelectedIndex + 1
+        symindex = CheckedList6.SelectedIndex + 1
         With Plot.ExtraSymbols.Ref(symindex)
             If .Active = 0 Then
-                GetPanel12().Enabled = False
+                Panel12.Enabled = False
             Else
-                GetPanel12().Enabled = True
+                Panel12.Enabled = True
             End If
-            GetTextBox2().Text = .LocationX
-            GetTextBox1().Text = .LocationY
+            TextBox2.Text = .LocationX
+            TextBox1.Text = .LocationY
             PlotFormFactory.DrawSymbolImage(3, Plot.ExtraSymbols.Group(symindex), GetSplitButton13().Image)
         End With
     End Sub
@@ -94,32 +94,32 @@ Partial Public NotInheritable Class KMPlotFrm
 	Private Sub XRefValSelected(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim inval As Integer
         ' The list is 0-based and RefVals is 1-based.
-        inval = GetCheckedListBox40().SelectedIndex + 1
+        inval = CheckedListBox40.SelectedIndex + 1
         With Plot.XRefValsLabs.RefVals(inval)
             If .RefValTxt.Active = 1 Then
-                GetPanel332().Enabled = True
+                Panel332.Enabled = True
             Else
-                GetPanel332().Enabled = False
+                Panel332.Enabled = False
             End If
 
-            GetTextBox36().Text = .RefValTxt.Text
+            TextBox36.Text = .RefValTxt.Text
 
             If .CustomLabel = Enums._YesNo.Yes Then
-                GetCheckBox37().Checked = True
+                CheckBox37.Checked = True
             Else
-                GetCheckBox37().Checked = False
+                CheckBox37.Checked = False
             End If
 
             If .CustomFont = Enums._YesNo.Yes Then
-                GetCheckBox39().Checked = True
+                CheckBox39.Checked = True
             Else
-                GetCheckBox39().Checked = False
+                CheckBox39.Checked = False
             End If
 
             If .CustomLayout = Enums._YesNo.Yes Then
-                GetCheckBox38().Checked = True
+                CheckBox38.Checked = True
             Else
-                GetCheckBox38().Checked = False
+                CheckBox38.Checked = False
             End If
         End With
     End Sub
@@ -127,32 +127,32 @@ Partial Public NotInheritable Class KMPlotFrm
 	Private Sub YRefValSelected(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim inval As Integer
         ' The list is 0-based and RefVals is 1-based.
-        inval = GetCheckedListBox31().SelectedIndex + 1
+        inval = CheckedListBox31.SelectedIndex + 1
         With Plot.YRefValsLabs.RefVals(inval)
             If .RefValTxt.Active = 1 Then
-                GetPanel25().Enabled = True
+                Panel25.Enabled = True
             Else
-                GetPanel25().Enabled = False
+                Panel25.Enabled = False
             End If
 
-            GetTextBox27().Text = .RefValTxt.Text
+            TextBox27.Text = .RefValTxt.Text
 
             If .CustomLabel = Enums._YesNo.Yes Then
-                GetCheckBox28().Checked = True
+                CheckBox28.Checked = True
             Else
-                GetCheckBox28().Checked = False
+                CheckBox28.Checked = False
             End If
 
             If .CustomFont = Enums._YesNo.Yes Then
-                GetCheckBox30().Checked = True
+                CheckBox30.Checked = True
             Else
-                GetCheckBox30().Checked = False
+                CheckBox30.Checked = False
             End If
 
             If .CustomLayout = Enums._YesNo.Yes Then
-                GetCheckBox29().Checked = True
+                CheckBox29.Checked = True
             Else
-                GetCheckBox29().Checked = False
+                CheckBox29.Checked = False
             End If
         End With
     End Sub
@@ -164,9 +164,9 @@ Partial Public NotInheritable Class KMPlotFrm
 		' the render runs. e.Argument must hold the plot at index 0 and the input at index 1.
 		plotCopy = CType(CType(e.Argument(0), KMPlotType).Clone(), KMPlotType)
 		pinCopy = CType(CType(e.Argument(1), KMPlotInType).Clone(), KMPlotInType)
-		Dim worker As System.ComponentModel.BackgroundWorker = GetPlotWorker()
+		Dim worker As System.ComponentModel.BackgroundWorker = PlotWorker
 		KMPlotFileModule.RenderPlot(pinCopy, plotCopy, worker)
-		SetPlotWorker(worker)
+		PlotWorker = worker
 	End Sub
 
 	Private Sub PlotWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
@@ -175,9 +175,9 @@ Partial Public NotInheritable Class KMPlotFrm
 			If Me._isLoaded Then
 				' A minimized form skips the image load but still counts the render.
 				If Me.WindowState <> FormWindowState.Minimized Then
-					Dim pic As PictureBox = GetPlotPictureBox()
+					Dim pic As PictureBox = PlotPictureBox
 					ChartHelpers.LoadImageFile(PlotInput.SPL.MetaFileName, pic)
-					SetPlotPictureBox(pic)
+					PlotPictureBox = pic
 				End If
 			End If
 			Me._countD = Me._countD + 1

@@ -254,10 +254,10 @@ Partial Public NotInheritable Class KMPlotFrm
             Case 209
                 ' Entry 0 of RefVals is written by cases 213 to 216, so list rows start at entry
                 ' 1. A SelectedIndex of -1 would therefore write entry 0.
-                Me.Plot.YRefValsLabs.RefVals(GetCheckedListBox31().SelectedIndex + 1).RefValTxt = Me._textLineData.Clone()
+                Me.Plot.YRefValsLabs.RefVals(CheckedListBox31.SelectedIndex + 1).RefValTxt = Me._textLineData.Clone()
 
             Case 210
-                Me.Plot.YRefValsLabs.RefVals(GetCheckedListBox31().SelectedIndex + 1).RefValTxt = Me._textLineData.Clone()
+                Me.Plot.YRefValsLabs.RefVals(CheckedListBox31.SelectedIndex + 1).RefValTxt = Me._textLineData.Clone()
 
             Case 212
                 Me.Plot.CensorTick = Me._tickmarkData.Clone()
@@ -290,10 +290,10 @@ Partial Public NotInheritable Class KMPlotFrm
                 Me.Plot.Meta = Me._metaData.Clone()
 
             Case 221
-                Me.Plot.XRefValsLabs.RefVals(GetCheckedListBox40().SelectedIndex + 1).RefValTxt = Me._textLineData.Clone()
+                Me.Plot.XRefValsLabs.RefVals(CheckedListBox40.SelectedIndex + 1).RefValTxt = Me._textLineData.Clone()
 
             Case 222
-                Me.Plot.XRefValsLabs.RefVals(GetCheckedListBox40().SelectedIndex + 1).RefValTxt = Me._textLineData.Clone()
+                Me.Plot.XRefValsLabs.RefVals(CheckedListBox40.SelectedIndex + 1).RefValTxt = Me._textLineData.Clone()
 
             Case 230
                 Me.Plot.Axis(0).Ref.Format = Me._numberFormatData.Clone()

@@ -18,13 +18,13 @@ Partial Public NotInheritable Class KMPlotFrm
             OrangeButtonSix.Visible = True
             OrangeButtonThree.Visible = False
 
-            GetPanel122().Visible = Plot.HasMainCI
+            Panel122.Visible = Plot.HasMainCI
 
-            GetPanel13().Visible = Plot.HasDataSyms
+            Panel13.Visible = Plot.HasDataSyms
 
-            GetCheckBox92().Visible = Plot.HasMainLineFill
-            GetPanelSlot02().Visible = Plot.HasMainLineFill
-            GetPanelSlot04().Visible = Plot.HasRefLineSingle
+            CheckBox92.Visible = Plot.HasMainLineFill
+            PanelSlot02.Visible = Plot.HasMainLineFill
+            PanelSlot04.Visible = Plot.HasRefLineSingle
 
             Panel1.Visible = False
         Else
@@ -35,26 +35,26 @@ Partial Public NotInheritable Class KMPlotFrm
 
             OrangeButtonThree.Visible = Plot.HasLegend
             ' Shown only when exactly two plot lines are displayed, not for one or three.
-            GetPanel52().Visible = (Plot.NumPlotLinesDisplayed = 2)
+            Panel52.Visible = (Plot.NumPlotLinesDisplayed = 2)
 
-            GetPanel74().Visible = Plot.HasMainCI
-            GetPanel6().Visible = Plot.HasFitCI
+            Panel74.Visible = Plot.HasMainCI
+            Panel6.Visible = Plot.HasFitCI
             ' These shared symbol panels stay visible if either symbol kind is present, while the
             ' censor-only controls below follow HasCensorSyms alone.
-            GetPanel04().Visible = (Plot.HasCensorSyms Or Plot.HasDataSyms)
-            GetPanel92().Visible = Plot.HasCensorSyms
-            GetPanel102().Visible = Plot.HasDataSyms
-            GetPanel82().Visible = Plot.HasRefLineSingle
+            Panel04.Visible = (Plot.HasCensorSyms Or Plot.HasDataSyms)
+            Panel92.Visible = Plot.HasCensorSyms
+            Panel102.Visible = Plot.HasDataSyms
+            Panel82.Visible = Plot.HasRefLineSingle
 
-            GetLabel132().Visible = Plot.HasCensorSyms
+            Label132.Visible = Plot.HasCensorSyms
 
-            GetSpinBox142().Visible = Plot.HasCensorSyms
-            GetPanel16().Visible = (Plot.HasCensorSyms Or Plot.HasDataSyms)
-            GetLabel55().Visible = Plot.HasCensorSyms
-            GetComboBox54().Visible = Plot.HasCensorSyms
+            SpinBox142.Visible = Plot.HasCensorSyms
+            Panel16.Visible = (Plot.HasCensorSyms Or Plot.HasDataSyms)
+            Label55.Visible = Plot.HasCensorSyms
+            ComboBox54.Visible = Plot.HasCensorSyms
             GetPanelSlot38().Visible = (Plot.HasCensorSyms Or Plot.HasDataSyms)
-            GetLabelSlot42().Visible = Plot.HasCensorSyms
-            GetComboBoxSlot43().Visible = Plot.HasCensorSyms
+            LabelSlot42.Visible = Plot.HasCensorSyms
+            ComboBoxSlot43.Visible = Plot.HasCensorSyms
 
         End If
 

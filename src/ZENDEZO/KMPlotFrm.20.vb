@@ -387,10 +387,10 @@ Inherits System.Windows.Forms.Form
             Text = _labelPrefix & StringTable.ReadString(233662)
             ' The menu item text uses a different suffix id from the caption. Both are rebuilt on
             ' every call, so they always follow the current _labelPrefix.
-            GetAboutMenuItem().Text = _labelPrefix & StringTable.ReadString(233687)
+            AboutMenuItem.Text = _labelPrefix & StringTable.ReadString(233687)
         Else
             Text = _labelPrefix & StringTable.ReadString(233710)
-            GetAboutMenuItem().Text = _labelPrefix & StringTable.ReadString(233737)
+            AboutMenuItem.Text = _labelPrefix & StringTable.ReadString(233737)
         End If
 
     End Sub

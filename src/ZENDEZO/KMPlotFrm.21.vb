@@ -65,9 +65,9 @@ Partial Public NotInheritable Class KMPlotFrm
             Button6.Enabled = True
         End If
         If YMinorActive = 0 Then
-            GetButton110.Enabled = False
+            Button110.Enabled = False
         Else
-            GetButton110.Enabled = True
+            Button110.Enabled = True
         End If
     End Sub
     Private Sub PopulateLineList(ByVal LineNum As Integer)
@@ -170,17 +170,17 @@ Partial Public NotInheritable Class KMPlotFrm
         GetCheckedListBoxSlot07.SelectedIndex = LineNum
     End Sub
     Private Sub PopulateExtraGroupList(ByVal RefNum As Integer)
-        GetCheckedList6.Items.Clear()
+        CheckedList6.Items.Clear()
         Dim I As Integer
         Dim SelIndex As Integer
         Dim Dis As Boolean
         For I = 1 To Plot.ExtraSymbols.NumGroups
             Dis = False
             If Plot.ExtraSymbols.Ref(I).Active <> 0 Then Dis = True
-            GetCheckedList6.Items.Add(StringTable.ReadString(62054) & I.ToString, Dis)
+            CheckedList6.Items.Add(StringTable.ReadString(62054) & I.ToString, Dis)
         Next
         SelIndex = SpecialFunctions.Add(RefNum - 1, 0)
-        GetCheckedList6.SelectedIndex = SelIndex
+        CheckedList6.SelectedIndex = SelIndex
     End Sub
     Private Sub PopulateRefValueList(ByVal CHL As CheckedListBox, ByVal RO As LegendStructures.RefValsStructure)
         CHL.Items.Clear()

@@ -9,31 +9,31 @@ Partial Public NotInheritable Class KMPlotFrm
         If Not _isLoaded Then
             ' Handlers are attached only while _isLoaded is False, so calling this again after
             ' load re-checks the saved position without subscribing twice.
-            AddHandler GetRadioButtonSlot28().CheckedChanged, AddressOf LegendPositionRadioChecked
-            AddHandler GetRadioButtonSlot26().CheckedChanged, AddressOf LegendPositionRadioChecked
-            AddHandler GetRadioButtonSlot24().CheckedChanged, AddressOf LegendPositionRadioChecked
-            AddHandler GetRadioButtonSlot10().CheckedChanged, AddressOf LegendPositionRadioChecked
-            AddHandler GetRadioButtonSlot4().CheckedChanged, AddressOf LegendPositionRadioChecked
-            AddHandler GetRadioButtonSlot44().CheckedChanged, AddressOf LegendPositionRadioChecked
-            AddHandler GetRadioButtonSlot42().CheckedChanged, AddressOf LegendPositionRadioChecked
-            AddHandler GetRadioButtonSlot16().CheckedChanged, AddressOf LegendPositionRadioChecked
-            AddHandler GetRadioButtonSlot8().CheckedChanged, AddressOf LegendPositionRadioChecked
-            AddHandler GetRadioButtonSlot40().CheckedChanged, AddressOf LegendPositionRadioChecked
-            AddHandler GetRadioButtonSlot38().CheckedChanged, AddressOf LegendPositionRadioChecked
-            AddHandler GetRadioButtonSlot36().CheckedChanged, AddressOf LegendPositionRadioChecked
-            AddHandler GetRadioButtonSlot14().CheckedChanged, AddressOf LegendPositionRadioChecked
-            AddHandler GetRadioButtonSlot6().CheckedChanged, AddressOf LegendPositionRadioChecked
-            AddHandler GetRadioButtonSlot34().CheckedChanged, AddressOf LegendPositionRadioChecked
-            AddHandler GetRadioButtonSlot32().CheckedChanged, AddressOf LegendPositionRadioChecked
-            AddHandler GetRadioButtonSlot30().CheckedChanged, AddressOf LegendPositionRadioChecked
-            AddHandler GetRadioButtonSlot12().CheckedChanged, AddressOf LegendPositionRadioChecked
-            AddHandler GetRadioButtonSlot22().CheckedChanged, AddressOf LegendPositionRadioChecked
-            AddHandler GetRadioButtonSlot20().CheckedChanged, AddressOf LegendPositionRadioChecked
-            AddHandler GetRadioButtonSlot18().CheckedChanged, AddressOf LegendPositionRadioChecked
-            AddHandler GetRadioButton4().CheckedChanged, AddressOf LegendPositionRadioChecked
-            AddHandler GetRadioButton3().CheckedChanged, AddressOf LegendPositionRadioChecked
-            AddHandler GetRadioButton2().CheckedChanged, AddressOf LegendPositionRadioChecked
-            AddHandler GetRadioButton1().CheckedChanged, AddressOf LegendPositionRadioChecked
+            AddHandler RadioButtonSlot28.CheckedChanged, AddressOf LegendPositionRadioChecked
+            AddHandler RadioButtonSlot26.CheckedChanged, AddressOf LegendPositionRadioChecked
+            AddHandler RadioButtonSlot24.CheckedChanged, AddressOf LegendPositionRadioChecked
+            AddHandler RadioButtonSlot10.CheckedChanged, AddressOf LegendPositionRadioChecked
+            AddHandler RadioButtonSlot4.CheckedChanged, AddressOf LegendPositionRadioChecked
+            AddHandler RadioButtonSlot44.CheckedChanged, AddressOf LegendPositionRadioChecked
+            AddHandler RadioButtonSlot42.CheckedChanged, AddressOf LegendPositionRadioChecked
+            AddHandler RadioButtonSlot16.CheckedChanged, AddressOf LegendPositionRadioChecked
+            AddHandler RadioButtonSlot8.CheckedChanged, AddressOf LegendPositionRadioChecked
+            AddHandler RadioButtonSlot40.CheckedChanged, AddressOf LegendPositionRadioChecked
+            AddHandler RadioButtonSlot38.CheckedChanged, AddressOf LegendPositionRadioChecked
+            AddHandler RadioButtonSlot36.CheckedChanged, AddressOf LegendPositionRadioChecked
+            AddHandler RadioButtonSlot14.CheckedChanged, AddressOf LegendPositionRadioChecked
+            AddHandler RadioButtonSlot6.CheckedChanged, AddressOf LegendPositionRadioChecked
+            AddHandler RadioButtonSlot34.CheckedChanged, AddressOf LegendPositionRadioChecked
+            AddHandler RadioButtonSlot32.CheckedChanged, AddressOf LegendPositionRadioChecked
+            AddHandler RadioButtonSlot30.CheckedChanged, AddressOf LegendPositionRadioChecked
+            AddHandler RadioButtonSlot12.CheckedChanged, AddressOf LegendPositionRadioChecked
+            AddHandler RadioButtonSlot22.CheckedChanged, AddressOf LegendPositionRadioChecked
+            AddHandler RadioButtonSlot20.CheckedChanged, AddressOf LegendPositionRadioChecked
+            AddHandler RadioButtonSlot18.CheckedChanged, AddressOf LegendPositionRadioChecked
+            AddHandler RadioButton4.CheckedChanged, AddressOf LegendPositionRadioChecked
+            AddHandler RadioButton3.CheckedChanged, AddressOf LegendPositionRadioChecked
+            AddHandler RadioButton2.CheckedChanged, AddressOf LegendPositionRadioChecked
+            AddHandler RadioButton1.CheckedChanged, AddressOf LegendPositionRadioChecked
         End If
 
         ' Inside 0 and 1 use separate sets of position codes: for example, 7 selects Slot8 outside
@@ -42,58 +42,58 @@ Partial Public NotInheritable Class KMPlotFrm
             Case 0
                 Select Case Plot.Legend.Position
                     Case 0
-                        GetRadioButtonSlot28().Checked = True
+                        RadioButtonSlot28.Checked = True
                     Case 1
-                        GetRadioButtonSlot26().Checked = True
+                        RadioButtonSlot26.Checked = True
                     Case 2
-                        GetRadioButtonSlot24().Checked = True
+                        RadioButtonSlot24.Checked = True
                     Case 3
-                        GetRadioButtonSlot22().Checked = True
+                        RadioButtonSlot22.Checked = True
                     Case 4
-                        GetRadioButtonSlot20().Checked = True
+                        RadioButtonSlot20.Checked = True
                     Case 5
-                        GetRadioButtonSlot18().Checked = True
+                        RadioButtonSlot18.Checked = True
                     Case 6
-                        GetRadioButtonSlot10().Checked = True
+                        RadioButtonSlot10.Checked = True
                     Case 7
-                        GetRadioButtonSlot8().Checked = True
+                        RadioButtonSlot8.Checked = True
                     Case 8
-                        GetRadioButtonSlot6().Checked = True
+                        RadioButtonSlot6.Checked = True
                     Case 9
-                        GetRadioButtonSlot16().Checked = True
+                        RadioButtonSlot16.Checked = True
                     Case 10
-                        GetRadioButtonSlot14().Checked = True
+                        RadioButtonSlot14.Checked = True
                     Case 11
-                        GetRadioButtonSlot12().Checked = True
+                        RadioButtonSlot12.Checked = True
                     Case 13
-                        GetRadioButton4().Checked = True
+                        RadioButton4.Checked = True
                     Case 14
-                        GetRadioButton3().Checked = True
+                        RadioButton3.Checked = True
                     Case 15
-                        GetRadioButton2().Checked = True
+                        RadioButton2.Checked = True
                     Case 16
-                        GetRadioButton1().Checked = True
+                        RadioButton1.Checked = True
                 End Select
             Case 1
                 Select Case Plot.Legend.Position
                     Case 0
-                        GetRadioButtonSlot4().Checked = True
+                        RadioButtonSlot4.Checked = True
                     Case 1
-                        GetRadioButtonSlot44().Checked = True
+                        RadioButtonSlot44.Checked = True
                     Case 2
-                        GetRadioButtonSlot42().Checked = True
+                        RadioButtonSlot42.Checked = True
                     Case 3
-                        GetRadioButtonSlot34().Checked = True
+                        RadioButtonSlot34.Checked = True
                     Case 4
-                        GetRadioButtonSlot32().Checked = True
+                        RadioButtonSlot32.Checked = True
                     Case 5
-                        GetRadioButtonSlot30().Checked = True
+                        RadioButtonSlot30.Checked = True
                     Case 7
-                        GetRadioButtonSlot40().Checked = True
+                        RadioButtonSlot40.Checked = True
                     Case 12
-                        GetRadioButtonSlot38().Checked = True
+                        RadioButtonSlot38.Checked = True
                     Case 10
-                        GetRadioButtonSlot36().Checked = True
+                        RadioButtonSlot36.Checked = True
                 End Select
         End Select
     End Sub
@@ -140,12 +140,12 @@ Partial Public NotInheritable Class KMPlotFrm
                 Select Case Plot.Axis(2).Scale
                     Case 1
                         Panel5().Enabled = False
-                        GetButton32().Enabled = True
-                        GetButton42().Enabled = True
+                        Button32.Enabled = True
+                        Button42.Enabled = True
                     Case 2
                         Panel5().Enabled = True
-                        GetButton32().Enabled = False
-                        GetButton42().Enabled = False
+                        Button32.Enabled = False
+                        Button42.Enabled = False
                 End Select
             Case 1
                 Plot.Axis(0).Scale = ComboBox4().SelectedIndex + 1
@@ -153,12 +153,12 @@ Partial Public NotInheritable Class KMPlotFrm
                 Select Case Plot.Axis(1).Scale
                     Case 1
                         Panel8().Enabled = False
-                        GetButton17().Enabled = True
-                        GetButton24().Enabled = True
+                        Button17.Enabled = True
+                        Button24.Enabled = True
                     Case 2
                         Panel8().Enabled = True
-                        GetButton17().Enabled = False
-                        GetButton24().Enabled = False
+                        Button17.Enabled = False
+                        Button24.Enabled = False
                 End Select
         End Select
         ' UpdateAxisControls runs after both Scale values are set.
@@ -169,7 +169,7 @@ Partial Public NotInheritable Class KMPlotFrm
 #Region " SetUpDnPlotLineItems "
     Private Sub FillSubOrderList(ByVal InSelPlotLine As Integer)
         Dim nn As Integer
-        GetListBox2().Items.Clear()
+        ListBox2.Items.Clear()
         ' The order of these names is fixed: Plot.SubOrder stores indexes into it. Slots 14 and 21
         ' always hold one of two labels, so later indexes never shift. Only the last slot (27) is
         ' optional.
@@ -250,10 +250,10 @@ Partial Public NotInheritable Class KMPlotFrm
         Dim LoopVar As Integer = 0
         ' The bound is inclusive, so NumOrderDisplayed + 1 items are listed.
         For LoopVar = 0 To Plot.NumOrderDisplayed
-            Dim CountVar = GetListBox2().Items.Add(SelLinName(Plot.SubOrder(LoopVar)))
+            Dim CountVar = ListBox2.Items.Add(SelLinName(Plot.SubOrder(LoopVar)))
         Next LoopVar
         ' InSelPlotLine must be -1 or less than the item count, or the ListBox throws.
-        GetListBox2().SelectedIndex = InSelPlotLine
+        ListBox2.SelectedIndex = InSelPlotLine
     End Sub
 
 #End Region
@@ -261,7 +261,7 @@ Partial Public NotInheritable Class KMPlotFrm
 #Region " SetUpDnEntryList"
     Private Sub FillLegendEntries(ByVal InSelCurve As Integer)
         Dim nn As Integer
-        GetListBox1().Items.Clear()
+        ListBox1.Items.Clear()
         ' Only names 0 to 3 are filled, so NumEntryOrder must be at least 3 and every EntryOrder
         ' value must be in 0..3. Adding an unfilled, null slot to the ListBox throws.
         Dim ChoiceName(Plot.Legend.NumEntryOrder) As String
@@ -270,9 +270,9 @@ Partial Public NotInheritable Class KMPlotFrm
         ChoiceName(2) = Reporting.StringTable.ReadString(26792)
         ChoiceName(3) = Reporting.StringTable.ReadString(26815)
         For nn = 0 To Plot.Legend.NumEntryOrder
-            Dim CountVar = GetListBox1().Items.Add(ChoiceName(Plot.Legend.EntryOrder(nn)))
+            Dim CountVar = ListBox1.Items.Add(ChoiceName(Plot.Legend.EntryOrder(nn)))
         Next nn
-        GetListBox1().SelectedIndex = InSelCurve
+        ListBox1.SelectedIndex = InSelCurve
     End Sub
 
 #End Region
@@ -287,7 +287,7 @@ Partial Public NotInheritable Class KMPlotFrm
         GetCheckedList1().Items.Clear()
         Dim LoopCounter As Integer = 0
         PanelSlot09().Enabled = False
-        GetPanel32().Enabled = False
+        Panel32.Enabled = False
         If Plot.PlotLines(1).CLLine.Active Then
             LoopCounter += 1
             _groupIndexMap(LoopCounter) = 1
@@ -389,7 +389,7 @@ Partial Public NotInheritable Class KMPlotFrm
             End If
 
             _countI = 0
-            Me.GetPlotWorker().RunWorkerAsync(New Object() {Plot, PlotInput})
+            PlotWorker.RunWorkerAsync(New Object() {Plot, PlotInput})
         Else
             _countI = 1
         End If

@@ -77,15 +77,15 @@ Partial Public NotInheritable Class KMPlotFrm
 
         '----- Get Graph Panel Tab Objects Enabling variable
         EnabVar = (Plot.AtRiskTable.ShowGroupHeading = 1)
-        GetDropDownAtRiskTableShowGroups().Enabled = EnabVar
-        GetLabelNc101().Enabled = EnabVar
-        GetComboBoxSlot45().Enabled = EnabVar
-        GetCheckAtRiskTableShowGLabelPrefix().Enabled = EnabVar
-        GetComboBoxSlot54().Enabled = EnabVar
-        GetLabelSlot182().Enabled = EnabVar
-        GetButtonSlot11().Enabled = EnabVar
-        GetLabelSlot09().Enabled = EnabVar
-        GetComboBoxSlot10().Enabled = EnabVar
+        DropDownAtRiskTableShowGroups.Enabled = EnabVar
+        LabelNC101.Enabled = EnabVar
+        ComboBoxSlot45.Enabled = EnabVar
+        CheckAtRiskTableShowGLabelPrefix.Enabled = EnabVar
+        ComboBoxSlot54.Enabled = EnabVar
+        LabelSlot182.Enabled = EnabVar
+        ButtonSlot11.Enabled = EnabVar
+        LabelSlot09.Enabled = EnabVar
+        ComboBoxSlot10.Enabled = EnabVar
 
         ' The two panels depend on the group-line display type as well, so they are only
         ' re-evaluated when headings are shown. Otherwise both stay disabled.
@@ -140,17 +140,17 @@ Partial Public NotInheritable Class KMPlotFrm
         '----- SPLPanels are the mechanism used to generate the initial code. They don't actually
         '       serve an on screen purpose because they are invisible so we just have to get the
         '       controls that are on them and incorporate them into the controls we need on screen.
-        For Each TabLoc In get_MainTabControl().TabPages
+        For Each TabLoc In MainTabControl.TabPages
             For Each SplCntrls In TabLoc.Controls
                 ' Adding a control to another parent removes it from the tab page's collection
                 ' while that collection is being enumerated.
-                get_BlueBorderPanelTwo().Controls.Add(SplCntrls)
+                BlueBorderPanelTwo.Controls.Add(SplCntrls)
             Next SplCntrls
         Next TabLoc
 
 
         '----- Increment Button Count so our buttons appear in the right order.
-        For Each SplCntrls In get_NcPanelOne().Controls
+        For Each SplCntrls In NcPanelOne.Controls
             If TypeOf SplCntrls Is RenlevoControls.ButtonOrange Then
                 _selectedTabIndex = _selectedTabIndex + 1
                 ' Every orange button in the left panel switches pages through the same handler.
@@ -160,9 +160,9 @@ Partial Public NotInheritable Class KMPlotFrm
 
         '----- Initializing graph tab for combined graphs
         If Plot.Has1Group = False Then
-            OnOrangeButtonMouseDown(get_OrangeButtonFive(), New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+            OnOrangeButtonMouseDown(OrangeButtonFive, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
         Else
-            OnOrangeButtonMouseDown(get_OrangeButtonSix(), New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+            OnOrangeButtonMouseDown(OrangeButtonSix, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
         End If
 
     End Sub
@@ -225,7 +225,7 @@ Partial Public NotInheritable Class KMPlotFrm
         '----- Loop through all of the buttons in the left column to find the right button name
         '       so we can set the right button text and image. 1st we do this for the buttons in
         '       the left panel
-        For Each SplCntrls In get_NcPanelOne().Controls
+        For Each SplCntrls In NcPanelOne.Controls
             If TypeOf (SplCntrls) Is System.Windows.Forms.Button Then
                 '----- If the button is a system button we just find the location in the array and
                 '       set it from there...
@@ -237,7 +237,7 @@ Partial Public NotInheritable Class KMPlotFrm
         Next SplCntrls
 
         '----- Loop through all tabs in our tab panel
-        For Each TabLoc1 As System.Windows.Forms.TabPage In get_MainTabControl().TabPages
+        For Each TabLoc1 As System.Windows.Forms.TabPage In MainTabControl.TabPages
             '----- Then we can loop through all of the panels on each of the tabs panel in the
             '       control (Not checkboxes but the ButtonsNC that are used as panel headings).
             For Each SplCntrls In TabLoc1.Controls
@@ -283,14 +283,14 @@ Partial Public NotInheritable Class KMPlotFrm
                 ' Pages are matched to the button by the number parsed from their names. Only the
                 ' first page with that number is brought to front. The next loop disables every
                 ' page whose number differs.
-                For Each SplCntrlsLoc In get_BlueBorderPanelTwo().Controls
+                For Each SplCntrlsLoc In BlueBorderPanelTwo.Controls
                     If ButCur = Reporting.SeriesModule.ParseIntegerField(SplCntrlsLoc.Name) Then
                         SplCntrlsLoc.Enabled = True
                         SplCntrlsLoc.BringToFront()
                         Exit For
                     End If
                 Next SplCntrlsLoc
-                For Each SplCntrlsLoc In get_BlueBorderPanelTwo().Controls
+                For Each SplCntrlsLoc In BlueBorderPanelTwo.Controls
                     If Not (ButCur = Reporting.SeriesModule.ParseIntegerField(SplCntrlsLoc.Name)) Then
                         SplCntrlsLoc.Enabled = False
                     End If
@@ -315,14 +315,14 @@ Partial Public NotInheritable Class KMPlotFrm
 
                 Select Case keyData
                     Case Keys.Up
-                        For Each SplCntrls1 In get_NcPanelOne().Controls
+                        For Each SplCntrls1 In NcPanelOne.Controls
                             If Not (SplCntrls1 Is Me._extraTabButton) And SplCntrls1.Visible Then
                                 If TypeOf (SplCntrls1) Is RenlevoControls.ButtonOrange Then
                                     ' A button counts as the one above only if its bottom lies
                                     ' within one heading-line height of the current top. Example:
                                     ' Top = 100 and height 24 accept a Bottom from 76 to 100.
                                     If SplCntrls1.Bottom <= Me._extraTabButton.Top And _
-                                            SplCntrls1.Bottom >= Me._extraTabButton.Top - GetTopHeadingLine().Height Then
+                                            SplCntrls1.Bottom >= Me._extraTabButton.Top - TopHeadingLine.Height Then
                                         OnOrangeButtonMouseDown(SplCntrls1, _
                                             New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
                                         SplCntrls1.Focus()
@@ -332,11 +332,11 @@ Partial Public NotInheritable Class KMPlotFrm
                             End If
                         Next SplCntrls1
                     Case Keys.Down
-                        For Each SplCntrls2 In get_NcPanelOne().Controls
+                        For Each SplCntrls2 In NcPanelOne.Controls
                             If Not (SplCntrls2 Is Me._extraTabButton) And SplCntrls2.Visible Then
                                 If TypeOf (SplCntrls2) Is RenlevoControls.ButtonOrange Then
                                     If SplCntrls2.Top >= Me._extraTabButton.Bottom And _
-                                            SplCntrls2.Top <= Me._extraTabButton.Bottom + GetTopHeadingLine().Height Then
+                                            SplCntrls2.Top <= Me._extraTabButton.Bottom + TopHeadingLine.Height Then
                                         OnOrangeButtonMouseDown(SplCntrls2, _
                                             New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
                                         SplCntrls2.Focus()
@@ -354,7 +354,7 @@ Partial Public NotInheritable Class KMPlotFrm
             ' When PlotWidth is 0, Tab from Apply goes to NcButtonTwo rather than following the
             ' normal tab order.
             If Reporting.GlobalSettings.PlotWidth = 0 Then
-                get_NcButtonTwo().Focus()
+                NcButtonTwo.Focus()
                 ReturnVar = True
             End If
         End If
@@ -369,13 +369,13 @@ Partial Public NotInheritable Class KMPlotFrm
         ' The Apply button is restyled and then stored back through its setter, which requires a
         ' ButtonNC.
         Reporting.ChartHelpers.ApplyToggleButtonStyle(True, ApplyBut)
-        SetApplyButton(CType(ApplyBut, RenlevoControls.ButtonNC))
+        ApplyButton = CType(ApplyBut, RenlevoControls.ButtonNC)
     End Sub
 
     Private Sub OnDeselectAllClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim ApplyBut As System.Windows.Forms.Button = GetApplyButton()
         Reporting.ChartHelpers.ApplyToggleButtonStyle(False, ApplyBut)
-        SetApplyButton(CType(ApplyBut, RenlevoControls.ButtonNC))
+        ApplyButton = CType(ApplyBut, RenlevoControls.ButtonNC)
     End Sub
 
     Private Sub OnButtonNcMouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
@@ -385,16 +385,16 @@ Partial Public NotInheritable Class KMPlotFrm
             ' The panels collapse when PlotWidth is 0 and expand otherwise.
             Dim Collapse As Boolean = (Reporting.GlobalSettings.PlotWidth = 0)
             Dim ApplyBut As System.Windows.Forms.Button = GetApplyButton()
-            Dim CurvedPanel As System.Windows.Forms.Panel = GetCurvedPanel()
-            Dim ToolbarPanel As System.Windows.Forms.Panel = GetToolbarPanel()
-            Dim MainSplit As System.Windows.Forms.SplitContainer = GetMainSplitContainer()
+            Dim CurvedPanel As System.Windows.Forms.Panel = CurvedPanel
+            Dim ToolbarPanel As System.Windows.Forms.Panel = ToolbarPanel
+            Dim MainSplit As System.Windows.Forms.SplitContainer = MainSplitContainer
             Reporting.ChartHelpers.TogglePanelCollapse(Collapse, ApplyBut, CurvedPanel, ToolbarPanel, MainSplit)
             ' The helper works on the controls passed in, and each one is stored back through its
             ' setter. The casts require the concrete control types the setters take.
-            SetMainSplitContainer(MainSplit)
-            SetToolbarPanel(CType(ToolbarPanel, RenlevoControls.PanelNC))
-            SetCurvedPanel(CType(CurvedPanel, RenlevoControls.PanelCurvedNC))
-            SetApplyButton(CType(ApplyBut, RenlevoControls.ButtonNC))
+            MainSplitContainer = MainSplit
+            ToolbarPanel = CType(ToolbarPanel, RenlevoControls.PanelNC)
+            CurvedPanel = CType(CurvedPanel, RenlevoControls.PanelCurvedNC)
+            ApplyButton = CType(ApplyBut, RenlevoControls.ButtonNC)
 
         End If
     End Sub
@@ -429,17 +429,17 @@ Partial Public NotInheritable Class KMPlotFrm
 
     Private Sub OnPerformButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' Forwards to the export button's own Click handling.
-        GetExportButton().PerformClick()
+        ExportButton.PerformClick()
     End Sub
 
     Private Sub OnCheckBoxChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' Check changes raised before loading completes are ignored, so filling the form does not
         ' change the picture display mode.
         If _isLoaded Then
-            Dim IsChecked As Boolean = GetAutoScaleCheckBox().Checked
-            Dim PlotPic As System.Windows.Forms.PictureBox = GetPlotPictureBox()
+            Dim IsChecked As Boolean = AutoScaleCheckBox.Checked
+            Dim PlotPic As System.Windows.Forms.PictureBox = PlotPictureBox
             Reporting.ChartHelpers.ApplyPictureDisplayMode(IsChecked, PlotPic, 0)
-            SetPlotPictureBox(CType(PlotPic, RenlevoControls.PictureBoxNC))
+            PlotPictureBox = CType(PlotPic, RenlevoControls.PictureBoxNC)
         End If
     End Sub
 
@@ -452,9 +452,9 @@ Partial Public NotInheritable Class KMPlotFrm
         ' other type changes nothing.
         Select Case PlotInput.SPL.GraphicsInitType
             Case 0, 1
-                Reporting.GlobalSettings.IsPrinting = GetCheckBoxSlot33().Checked
+                Reporting.GlobalSettings.IsPrinting = CheckBoxSlot33.Checked
             Case 2
-                Reporting.GlobalSettings.IsSaved = GetCheckBoxSlot33().Checked
+                Reporting.GlobalSettings.IsSaved = CheckBoxSlot33.Checked
         End Select
     End Sub
 

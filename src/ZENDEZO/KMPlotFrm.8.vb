@@ -20,115 +20,115 @@ Partial Public NotInheritable Class KMPlotFrm
             ' The sender is matched by control name, so names must be unique; the first matching
             ' Case wins.
             Select Case SenderString
-                Case GetComboBoxSlot51().Name
-                    Plot.AtRiskTable.Table.Label.Text = GetComboBoxSlot51().Text
-                Case get_ComboBox1().Name
-                    Plot.AtRiskTable.Table.Label2.Text = get_ComboBox1().Text
-                Case GetComboBoxSlot54().Name
-                    Plot.AtRiskTable.PrefixStr = GetComboBoxSlot54().Text
+                Case ComboBoxSlot51.Name
+                    Plot.AtRiskTable.Table.Label.Text = ComboBoxSlot51.Text
+                Case ComboBox1.Name
+                    Plot.AtRiskTable.Table.Label2.Text = ComboBox1.Text
+                Case ComboBoxSlot54.Name
+                    Plot.AtRiskTable.PrefixStr = ComboBoxSlot54.Text
                 Case ComboBoxSlot03().Name
                     ' The list index is shifted by one before the map lookup, e.g. selected row 2
                     ' reads _groupIndexMap(3). With no row selected, SelectedIndex is -1 and entry
                     ' 0 is read.
                     Plot.Legend.TLab(_groupIndexMap(GetCheckedList1().SelectedIndex + 1)).TxT.Text = ComboBoxSlot03().Text
-                Case GetComboBox08().Name
-                    Plot.Axis(0).Label.Text = GetComboBox08().Text
-                Case GetComboBox22().Name
-                    Plot.Axis(1).Label.Text = GetComboBox22().Text
-                Case GetComboBox09().Name
-                    Plot.Axis(2).Label.Text = GetComboBox09().Text
-                Case GetComboBox111().Name
-                    Plot.Axis(3).Label.Text = GetComboBox111().Text
-                Case GetComboBox07().Name
-                    Plot.Labs.Title1(2).Text = GetComboBox07().Text
-                Case GetComboBox06().Name
-                    Plot.Labs.Title2(2).Text = GetComboBox06().Text
-                Case GetComboBox05().Name
-                    Plot.Labs.Title1(3).Text = GetComboBox05().Text
-                Case GetComboBox04().Name
-                    Plot.Labs.Title2(3).Text = GetComboBox04().Text
-                Case GetComboBox63().Name
-                    Plot.Labs.Title1(0).Text = GetComboBox63().Text
-                Case GetComboBox52().Name
-                    Plot.Labs.Title2(0).Text = GetComboBox52().Text
-                Case GetComboBox42().Name
-                    Plot.Labs.Title1(1).Text = GetComboBox42().Text
-                Case GetComboBox33().Name
-                    Plot.Labs.Title2(1).Text = GetComboBox33().Text
-                Case GetComboBox03().Name
-                    Plot.Legend.Label.Text = GetComboBox03().Text
-                Case GetComboBox36().Name
-                    Plot.Legend.Label2.Text = GetComboBox36().Text
-                Case GetComboBox5().Name
+                Case ComboBox08.Name
+                    Plot.Axis(0).Label.Text = ComboBox08.Text
+                Case ComboBox22.Name
+                    Plot.Axis(1).Label.Text = ComboBox22.Text
+                Case ComboBox09.Name
+                    Plot.Axis(2).Label.Text = ComboBox09.Text
+                Case ComboBox111.Name
+                    Plot.Axis(3).Label.Text = ComboBox111.Text
+                Case ComboBox07.Name
+                    Plot.Labs.Title1(2).Text = ComboBox07.Text
+                Case ComboBox06.Name
+                    Plot.Labs.Title2(2).Text = ComboBox06.Text
+                Case ComboBox05.Name
+                    Plot.Labs.Title1(3).Text = ComboBox05.Text
+                Case ComboBox04.Name
+                    Plot.Labs.Title2(3).Text = ComboBox04.Text
+                Case ComboBox63.Name
+                    Plot.Labs.Title1(0).Text = ComboBox63.Text
+                Case ComboBox52.Name
+                    Plot.Labs.Title2(0).Text = ComboBox52.Text
+                Case ComboBox42.Name
+                    Plot.Labs.Title1(1).Text = ComboBox42.Text
+                Case ComboBox33.Name
+                    Plot.Labs.Title2(1).Text = ComboBox33.Text
+                Case ComboBox03.Name
+                    Plot.Legend.Label.Text = ComboBox03.Text
+                Case ComboBox36.Name
+                    Plot.Legend.Label2.Text = ComboBox36.Text
+                Case ComboBox5.Name
                     ' Axes 0 and 1 share reference limits, so axis 1 always copies axis 0. Axes 3
                     ' and 2 are paired the same way below.
-                    Plot.Axis(0).Ref.MaxHold = GetComboBox5().Text
+                    Plot.Axis(0).Ref.MaxHold = ComboBox5.Text
                     Plot.Axis(1).Ref.MaxHold = Plot.Axis(0).Ref.MaxHold
-                Case GetComboBox6().Name
-                    Plot.Axis(0).Ref.MinHold = GetComboBox6().Text
+                Case ComboBox6.Name
+                    Plot.Axis(0).Ref.MinHold = ComboBox6.Text
                     Plot.Axis(1).Ref.MinHold = Plot.Axis(0).Ref.MinHold
-                Case GetComboBox3().Name
-                    Plot.Axis(3).Ref.MaxHold = GetComboBox3().Text
+                Case ComboBox3.Name
+                    Plot.Axis(3).Ref.MaxHold = ComboBox3.Text
                     Plot.Axis(2).Ref.MaxHold = Plot.Axis(3).Ref.MaxHold
-                Case GetComboBox44().Name
-                    Plot.Axis(3).Ref.MinHold = GetComboBox44().Text
+                Case ComboBox44.Name
+                    Plot.Axis(3).Ref.MinHold = ComboBox44.Text
                     Plot.Axis(2).Ref.MinHold = Plot.Axis(3).Ref.MinHold
-                Case GetComboBox9().Name
-                    Plot.Axis(0).Ref.MaxLineStr = GetComboBox9().Text
+                Case ComboBox9.Name
+                    Plot.Axis(0).Ref.MaxLineStr = ComboBox9.Text
                     Plot.Axis(1).Ref.MaxLineStr = Plot.Axis(0).Ref.MaxLineStr
-                Case GetComboBox10().Name
-                    Plot.Axis(0).Ref.MinLineStr = GetComboBox10().Text
+                Case ComboBox10.Name
+                    Plot.Axis(0).Ref.MinLineStr = ComboBox10.Text
                     Plot.Axis(1).Ref.MinLineStr = Plot.Axis(0).Ref.MinLineStr
-                Case GetComboBox7().Name
-                    Plot.Axis(3).Ref.MaxLineStr = GetComboBox7().Text
+                Case ComboBox7.Name
+                    Plot.Axis(3).Ref.MaxLineStr = ComboBox7.Text
                     Plot.Axis(2).Ref.MaxLineStr = Plot.Axis(3).Ref.MaxLineStr
-                Case GetComboBox8().Name
-                    Plot.Axis(3).Ref.MinLineStr = GetComboBox8().Text
+                Case ComboBox8.Name
+                    Plot.Axis(3).Ref.MinLineStr = ComboBox8.Text
                     Plot.Axis(2).Ref.MinLineStr = Plot.Axis(3).Ref.MinLineStr
-                Case GetComboBox14().Name
-                    Plot.Axis(3).CrossesAxis = GetComboBox14().Text
-                Case GetComboBox132().Name
-                    Plot.Axis(2).CrossesAxis = GetComboBox132().Text
-                Case GetComboBox11().Name
-                    Plot.Axis(0).CrossesAxis = GetComboBox11().Text
-                Case GetComboBox122().Name
-                    Plot.Axis(1).CrossesAxis = GetComboBox122().Text
+                Case ComboBox14.Name
+                    Plot.Axis(3).CrossesAxis = ComboBox14.Text
+                Case ComboBox132.Name
+                    Plot.Axis(2).CrossesAxis = ComboBox132.Text
+                Case ComboBox11.Name
+                    Plot.Axis(0).CrossesAxis = ComboBox11.Text
+                Case ComboBox122.Name
+                    Plot.Axis(1).CrossesAxis = ComboBox122.Text
                     'Ex
-                Case GetComboBoxSlot17().Name
+                Case ComboBoxSlot17.Name
                     ' Marks that the data limits were edited here.
                     _dataLimitsChanged = True
-                    Plot.Ex.XMin = SpecialFunctions.ToDouble2(GetComboBoxSlot17().Text)
-                Case GetComboBoxSlot16().Name
+                    Plot.Ex.XMin = SpecialFunctions.ToDouble2(ComboBoxSlot17.Text)
+                Case ComboBoxSlot16.Name
                     _dataLimitsChanged = True
-                    Plot.Ex.XMax = SpecialFunctions.ToDouble2(GetComboBoxSlot16().Text)
-                Case GetComboBoxSlot11().Name
+                    Plot.Ex.XMax = SpecialFunctions.ToDouble2(ComboBoxSlot16.Text)
+                Case ComboBoxSlot11.Name
                     _dataLimitsChanged = True
-                    Plot.Ex.YMin = SpecialFunctions.ToDouble2(GetComboBoxSlot11().Text)
-                Case GetComboBoxSlot13().Name
+                    Plot.Ex.YMin = SpecialFunctions.ToDouble2(ComboBoxSlot11.Text)
+                Case ComboBoxSlot13.Name
                     _dataLimitsChanged = True
-                    Plot.Ex.YMax = SpecialFunctions.ToDouble2(GetComboBoxSlot13().Text)
-                Case GetComboBox18().Name
-                    Plot.GridLine1(0).Txt = GetComboBox18().Text
+                    Plot.Ex.YMax = SpecialFunctions.ToDouble2(ComboBoxSlot13.Text)
+                Case ComboBox18.Name
+                    Plot.GridLine1(0).Txt = ComboBox18.Text
                     ' Any of the four grid-line texts rebuilds all extra lines from all four, then
                     ' the legend is rebuilt after the new lines exist.
                     PlotFormFactory.BuildExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), Plot.GridLine2(0), Plot.GridLine1(1), Plot.GridLine2(1))
                     RebuildLegend()
-                Case GetComboBox15().Name
-                    Plot.GridLine2(0).Txt = GetComboBox15().Text
+                Case ComboBox15.Name
+                    Plot.GridLine2(0).Txt = ComboBox15.Text
                     PlotFormFactory.BuildExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), Plot.GridLine2(0), Plot.GridLine1(1), Plot.GridLine2(1))
                     RebuildLegend()
-                Case GetComboBox17().Name
-                    Plot.GridLine1(1).Txt = GetComboBox17().Text
+                Case ComboBox17.Name
+                    Plot.GridLine1(1).Txt = ComboBox17.Text
                     PlotFormFactory.BuildExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), Plot.GridLine2(0), Plot.GridLine1(1), Plot.GridLine2(1))
                     RebuildLegend()
-                Case GetComboBox16().Name
-                    Plot.GridLine2(1).Txt = GetComboBox16().Text
+                Case ComboBox16.Name
+                    Plot.GridLine2(1).Txt = ComboBox16.Text
                     PlotFormFactory.BuildExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), Plot.GridLine2(0), Plot.GridLine1(1), Plot.GridLine2(1))
                     RebuildLegend()
-                Case GetComboBox242().Name
-                    Plot.YRefValsLine.Txt = GetComboBox242().Text
-                Case GetComboBox23().Name
-                    Plot.XRefValsLine.Txt = GetComboBox23().Text
+                Case ComboBox242.Name
+                    Plot.YRefValsLine.Txt = ComboBox242.Text
+                Case ComboBox23.Name
+                    Plot.XRefValsLine.Txt = ComboBox23.Text
             End Select
             ' The text is compared with whatever text last started a redraw, from any box. VB
             ' treats a Nothing string as empty here, so an empty first text does not redraw.

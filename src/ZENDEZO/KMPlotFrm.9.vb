@@ -36,10 +36,10 @@ Partial Public NotInheritable Class KMPlotFrm
                 With Plot.AtRiskTable.Table.GLab(Plot.AtRiskTable.Table.GroupOrder(e.Index + 1))
                     If e.NewValue = CheckState.Unchecked Then
                         .Show = 0
-                        get_Panel82.Enabled = False
+                        Panel82.Enabled = False
                     Else
                         .Show = 1
-                        get_Panel82.Enabled = True
+                        Panel82.Enabled = True
                     End If
                 End With
                 StartBackgroundRedraw()
@@ -52,11 +52,11 @@ Partial Public NotInheritable Class KMPlotFrm
                         If e.NewValue = CheckState.Unchecked Then
                             .Show = 0
                             PanelSlot09.Enabled = False
-                            GetPanel32.Enabled = False
+                            Panel32.Enabled = False
                         Else
                             .Show = 1
                             PanelSlot09.Enabled = True
-                            GetPanel32.Enabled = True
+                            Panel32.Enabled = True
                         End If
                     End With
                     StartBackgroundRedraw()
@@ -95,24 +95,24 @@ Partial Public NotInheritable Class KMPlotFrm
                 With Plot.Line(e.Index + 1)
                     If e.NewValue = CheckState.Unchecked Then
                         .Active = 0
-                        GetPanelSlot56.Enabled = False
+                        PanelSlot56.Enabled = False
                     Else
                         .Active = 1
-                        GetPanelSlot56.Enabled = True
+                        PanelSlot56.Enabled = True
                     End If
                 End With
                 ' The vertical legend list is rebuilt after a line's Active flag changes and
                 ' before the redraw.
                 PopulateVerticalLegendList(Plot.NumLines - 1)
                 StartBackgroundRedraw()
-            Case GetCheckedList6.Name
+            Case CheckedList6.Name
                 With Plot.ExtraSymbols.Ref(e.Index + 1)
                     If e.NewValue = CheckState.Unchecked Then
                         .Active = 0
-                        GetPanel12.Enabled = False
+                        Panel12.Enabled = False
                     Else
                         .Active = 1
-                        GetPanel12.Enabled = True
+                        Panel12.Enabled = True
                     End If
                 End With
                 ' Symbol legend entries are reapplied before the redraw so the redraw uses the new
@@ -123,32 +123,32 @@ Partial Public NotInheritable Class KMPlotFrm
                 With Plot.Labs.Comments(e.Index + 1)
                     If e.NewValue = CheckState.Unchecked Then
                         .Active = 0
-                        GetPanelSlot94.Enabled = False
+                        PanelSlot94.Enabled = False
                     Else
                         .Active = 1
-                        GetPanelSlot94.Enabled = True
+                        PanelSlot94.Enabled = True
                     End If
                 End With
                 StartBackgroundRedraw()
-            Case GetCheckedListBox31.Name
+            Case CheckedListBox31.Name
                 With Plot.YRefValsLabs.RefVals(e.Index + 1)
                     If e.NewValue = CheckState.Unchecked Then
                         .RefValTxt.Active = 0
-                        GetPanel25.Enabled = False
+                        Panel25.Enabled = False
                     Else
                         .RefValTxt.Active = 1
-                        GetPanel25.Enabled = True
+                        Panel25.Enabled = True
                     End If
                 End With
                 StartBackgroundRedraw()
-            Case GetCheckedListBox40.Name
+            Case CheckedListBox40.Name
                 With Plot.XRefValsLabs.RefVals(e.Index + 1)
                     If e.NewValue = CheckState.Unchecked Then
                         .RefValTxt.Active = 0
-                        GetPanel332.Enabled = False
+                        Panel332.Enabled = False
                     Else
                         .RefValTxt.Active = 1
-                        GetPanel332.Enabled = True
+                        Panel332.Enabled = True
                     End If
                 End With
                 StartBackgroundRedraw()
@@ -168,66 +168,66 @@ Partial Public NotInheritable Class KMPlotFrm
         '**************************** Line text
         Dim group, IDX, iDX2 As Integer
         Select Case nam
-            Case GetTextBoxSlot70.Name
+            Case TextBoxSlot70.Name
                 ' Every box writes to the item selected in its own list; with no selection
                 ' SelectedIndex is -1, so element 0 is addressed.
-                Plot.Line(GetCheckedList5.SelectedIndex + 1).X1 = GetTextBoxSlot70.Text
-            Case GetTextBoxSlot62.Name
-                Plot.Line(GetCheckedList5.SelectedIndex + 1).X2 = GetTextBoxSlot62.Text
-            Case GetTextBoxSlot66.Name
-                Plot.Line(GetCheckedList5.SelectedIndex + 1).Y1 = GetTextBoxSlot66.Text
-            Case GetTextBoxSlot58.Name
-                Plot.Line(GetCheckedList5.SelectedIndex + 1).Y2 = GetTextBoxSlot58.Text
-            Case GetTextBoxSlot98.Name
-                Plot.Labs.Comments(GetCheckedList7.SelectedIndex + 1).Text = GetTextBoxSlot98.Text
+                Plot.Line(GetCheckedList5.SelectedIndex + 1).X1 = TextBoxSlot70.Text
+            Case TextBoxSlot62.Name
+                Plot.Line(GetCheckedList5.SelectedIndex + 1).X2 = TextBoxSlot62.Text
+            Case TextBoxSlot66.Name
+                Plot.Line(GetCheckedList5.SelectedIndex + 1).Y1 = TextBoxSlot66.Text
+            Case TextBoxSlot58.Name
+                Plot.Line(GetCheckedList5.SelectedIndex + 1).Y2 = TextBoxSlot58.Text
+            Case TextBoxSlot98.Name
+                Plot.Labs.Comments(GetCheckedList7.SelectedIndex + 1).Text = TextBoxSlot98.Text
                 ' The list row shows the comment text, so it is updated together with the model to
                 ' keep them matching.
-                GetCheckedList7.Items(GetCheckedList7.SelectedIndex) = GetTextBoxSlot98.Text
-            Case GetTextBoxSlot102.Name
+                GetCheckedList7.Items(GetCheckedList7.SelectedIndex) = TextBoxSlot98.Text
+            Case TextBoxSlot102.Name
                 With Plot.Labs.Comments(GetCheckedList7.SelectedIndex + 1)
                     ' Positions are stored per layout type, so only the entry for the comment's
                     ' current LayType changes.
-                    .LocationV(.LayType) = GetTextBoxSlot102.Text  '********* Locations combined
+                    .LocationV(.LayType) = TextBoxSlot102.Text  '********* Locations combined
                 End With
-            Case GetTextBoxSlot100.Name
+            Case TextBoxSlot100.Name
                 With Plot.Labs.Comments(GetCheckedList7.SelectedIndex + 1)
-                    .LocationH(.LayType) = GetTextBoxSlot100.Text  '********* Locations combined
+                    .LocationH(.LayType) = TextBoxSlot100.Text  '********* Locations combined
                 End With
-            Case GetTextBox2.Name
-                IDX = GetCheckedList6.SelectedIndex + 1
-                Plot.ExtraSymbols.Ref(IDX).LocationX = GetTextBox2.Text
+            Case TextBox2.Name
+                IDX = CheckedList6.SelectedIndex + 1
+                Plot.ExtraSymbols.Ref(IDX).LocationX = TextBox2.Text
 
-            Case GetTextBox1.Name
-                iDX2 = GetCheckedList6.SelectedIndex + 1
-                Plot.ExtraSymbols.Ref(iDX2).LocationY = GetTextBox1.Text
-            Case GetTextBox32.Name
+            Case TextBox1.Name
+                iDX2 = CheckedList6.SelectedIndex + 1
+                Plot.ExtraSymbols.Ref(iDX2).LocationY = TextBox1.Text
+            Case TextBox32.Name
                 ' Title and label boxes for groups go through GroupOrder, the same mapping the
                 ' check handler uses, so both edit the same group.
                 group = Plot.Legend.GroupOrder(GetCheckedList4.SelectedIndex + 1)
-                Plot.Legend.GLab(group).TxT.Text = GetTextBox32.Text
-            Case GetTextBox12.Name
-                Plot.Legend.TLab(_groupIndexMap(GetCheckedList1.SelectedIndex + 1)).CombiningText = GetTextBox12.Text
+                Plot.Legend.GLab(group).TxT.Text = TextBox32.Text
+            Case TextBox12.Name
+                Plot.Legend.TLab(_groupIndexMap(GetCheckedList1.SelectedIndex + 1)).CombiningText = TextBox12.Text
             Case TextBoxSlot54.Name
                 Plot.Legend.VLab(_vLabOrder(GetCheckedList3.SelectedIndex + 1)).TxT.Text = TextBoxSlot54.Text
             Case TextBoxSlot55.Name
                 Plot.Legend.SLab(_intArrayB(GetCheckedList2.SelectedIndex + 1)).TxT.Text = TextBoxSlot55.Text
                 '******* Title/headers
-            Case GetTextBox22.Name
+            Case TextBox22.Name
                 group = Plot.Legend.GroupOrder(GetCheckedList4.SelectedIndex + 1)
-                Plot.Legend.GLab(group).Title.Text = GetTextBox22.Text
-            Case GetTextBox3.Name '******* Title
-                Plot.Legend.TLab(_groupIndexMap(GetCheckedList1.SelectedIndex + 1)).Title.Text = GetTextBox3.Text
-            Case GetTextBox4.Name
-                Plot.Legend.VLab(_vLabOrder(GetCheckedList3.SelectedIndex + 1)).Title.Text = GetTextBox4.Text
+                Plot.Legend.GLab(group).Title.Text = TextBox22.Text
+            Case TextBox3.Name '******* Title
+                Plot.Legend.TLab(_groupIndexMap(GetCheckedList1.SelectedIndex + 1)).Title.Text = TextBox3.Text
+            Case TextBox4.Name
+                Plot.Legend.VLab(_vLabOrder(GetCheckedList3.SelectedIndex + 1)).Title.Text = TextBox4.Text
             Case TextBox1.Name
                 Plot.Legend.SLab(_intArrayB(GetCheckedList2.SelectedIndex + 1)).Title.Text = TextBox1.Text
-            Case GetTextBox27.Name
-                Plot.YRefValsLabs.RefVals(GetCheckedListBox31.SelectedIndex + 1).RefValTxt.Text = GetTextBox27.Text
-            Case GetTextBox36.Name
-                Plot.XRefValsLabs.RefVals(GetCheckedListBox40.SelectedIndex + 1).RefValTxt.Text = GetTextBox36.Text
-            Case GetTextBoxSlot02.Name
+            Case TextBox27.Name
+                Plot.YRefValsLabs.RefVals(CheckedListBox31.SelectedIndex + 1).RefValTxt.Text = TextBox27.Text
+            Case TextBox36.Name
+                Plot.XRefValsLabs.RefVals(CheckedListBox40.SelectedIndex + 1).RefValTxt.Text = TextBox36.Text
+            Case TextBoxSlot02.Name
                 Dim group2 As Integer = Plot.AtRiskTable.Table.GroupOrder(GetCheckedListBoxSlot07.SelectedIndex + 1)
-                Plot.AtRiskTable.Table.GLab(group2).TxT.Text = GetTextBoxSlot02.Text
+                Plot.AtRiskTable.Table.GLab(group2).TxT.Text = TextBoxSlot02.Text
 
             ' Any other box refreshes the legend group list for the selected group instead of
             ' writing a value.

@@ -1010,7 +1010,6 @@ Partial Public NotInheritable Class KMPlotFrm
     ''' This field is not declared WithEvents, so no Handles clause can refer to it. Events on this
     ''' button have to be attached with AddHandler and removed with RemoveHandler.
     ''' </summary>
-    Private _extraTabButton As RenlevoControls.ButtonOrange
     ''' <summary>
     ''' Fields declared with Dim at class level are Private. Integer fields such as this one start
     ''' at 0 until assigned, and 0 is also a valid first tab index, so the default value alone does
@@ -1030,7 +1029,6 @@ Partial Public NotInheritable Class KMPlotFrm
     ''' </summary>
     Dim MaxIndex As Integer
     Dim _indexB As Integer
-    Dim FormType As Integer
     ''' <summary>
     ''' _kmPlotIndex starts at 0, which is also a valid first index, so the default value alone
     ''' cannot signal that no plot has been chosen.
@@ -1077,19 +1075,14 @@ Partial Public NotInheritable Class KMPlotFrm
     ''' <summary>
     ''' Boolean fields like this one and _isFlagD, _isFlagE and _isFlagF start False until assigned.
     ''' </summary>
-    Dim _isFlagA As Boolean
     Dim _dataLimitsChanged As Boolean
-    Dim _isLoaded As Boolean
     Dim _countD As Integer
     ''' <summary>
     ''' These three arrays follow the same rule as LabelTexts: they are Nothing until sized. A ReDim
     ''' without Preserve discards whatever they held before.
     ''' </summary>
-    Dim _groupIndexMap() As Integer
     Dim _intArrayB() As Integer
     Dim _vLabOrder() As Integer
-    Dim _isFlagD As Boolean
-    Dim _isFlagE As Boolean
     ''' <summary>
     ''' Both splitter distances start at 0 until assigned. A restore step cannot tell an unsaved
     ''' distance from a saved distance of 0 by the value alone.
@@ -1099,9 +1092,6 @@ Partial Public NotInheritable Class KMPlotFrm
     ''' <summary>
     ''' IsLoading is declared Integer rather than Boolean and starts at 0.
     ''' </summary>
-    Dim IsLoading As Integer
-    Dim _countH As Integer
-    Dim _countI As Integer
     Dim _isFlagF As Boolean
     ''' <summary>
     ''' These string fields start as Nothing. Calling a member such as Length or Trim on one before

@@ -17,102 +17,102 @@ Partial Public NotInheritable Class ProbPlotFrm
                     ' SelectedIndex is zero-based and _groupIndexMap is read from element 1, hence
                     ' the +1. With no selection, SelectedIndex is -1 and element 0 is used.
                     _probPlot.Legend.TLab(_groupIndexMap(GetCheckedListBox1().SelectedIndex + 1)).TxT.Text = GetComboBox4().Text
-                Case GetComboBoxControl49().Name 'Axis 1
-                    _probPlot.Axis(0).Label.Text = GetComboBoxControl49().Text
-                Case GetComboBox022().Name 'Axis 2
-                    _probPlot.Axis(1).Label.Text = GetComboBox022().Text
-                Case GetComboBoxControl51().Name 'Axis 3
-                    _probPlot.Axis(2).Label.Text = GetComboBoxControl51().Text
-                Case GetComboBox01().Name 'Axis 4
-                    _probPlot.Axis(3).Label.Text = GetComboBox01().Text
-                Case GetComboBoxControl28().Name
-                    _probPlot.Labs.Title1(2).Text = GetComboBoxControl28().Text
-                Case GetComboBoxControl25().Name
-                    _probPlot.Labs.Title2(2).Text = GetComboBoxControl25().Text
-                Case GetComboBoxControl24().Name
-                    _probPlot.Labs.Title1(3).Text = GetComboBoxControl24().Text
-                Case GetComboBoxControl22().Name
-                    _probPlot.Labs.Title2(3).Text = GetComboBoxControl22().Text
-                Case GetComboBox06().Name
-                    _probPlot.Labs.Title1(0).Text = GetComboBox06().Text
-                Case GetComboBox052().Name
-                    _probPlot.Labs.Title2(0).Text = GetComboBox052().Text
-                Case GetComboBox042().Name
-                    _probPlot.Labs.Title1(1).Text = GetComboBox042().Text
-                Case GetComboBox032().Name
-                    _probPlot.Labs.Title2(1).Text = GetComboBox032().Text
-                Case GetComboBoxControl15().Name
-                    _probPlot.Legend.Label.Text = GetComboBoxControl15().Text
-                Case GetComboBox52().Name
-                    _probPlot.Legend.Label2.Text = GetComboBox52().Text
-                Case GetScaleComboBox().Name
-                    _probPlot.ProbParams.ShapeParm = GetScaleComboBox().Text
-                Case GetSortComboBox().Name
-                    _probPlot.ProbParams.Prcntc = GetSortComboBox().Text
-                Case GetComboBox02().Name
+                Case ComboBoxControl49.Name 'Axis 1
+                    _probPlot.Axis(0).Label.Text = ComboBoxControl49.Text
+                Case ComboBox022.Name 'Axis 2
+                    _probPlot.Axis(1).Label.Text = ComboBox022.Text
+                Case ComboBoxControl51.Name 'Axis 3
+                    _probPlot.Axis(2).Label.Text = ComboBoxControl51.Text
+                Case ComboBox01.Name 'Axis 4
+                    _probPlot.Axis(3).Label.Text = ComboBox01.Text
+                Case ComboBoxControl28.Name
+                    _probPlot.Labs.Title1(2).Text = ComboBoxControl28.Text
+                Case ComboBoxControl25.Name
+                    _probPlot.Labs.Title2(2).Text = ComboBoxControl25.Text
+                Case ComboBoxControl24.Name
+                    _probPlot.Labs.Title1(3).Text = ComboBoxControl24.Text
+                Case ComboBoxControl22.Name
+                    _probPlot.Labs.Title2(3).Text = ComboBoxControl22.Text
+                Case ComboBox06.Name
+                    _probPlot.Labs.Title1(0).Text = ComboBox06.Text
+                Case ComboBox052.Name
+                    _probPlot.Labs.Title2(0).Text = ComboBox052.Text
+                Case ComboBox042.Name
+                    _probPlot.Labs.Title1(1).Text = ComboBox042.Text
+                Case ComboBox032.Name
+                    _probPlot.Labs.Title2(1).Text = ComboBox032.Text
+                Case ComboBoxControl15.Name
+                    _probPlot.Legend.Label.Text = ComboBoxControl15.Text
+                Case ComboBox52.Name
+                    _probPlot.Legend.Label2.Text = ComboBox52.Text
+                Case ScaleComboBox.Name
+                    _probPlot.ProbParams.ShapeParm = ScaleComboBox.Text
+                Case SortComboBox.Name
+                    _probPlot.ProbParams.Prcntc = SortComboBox.Text
+                Case ComboBox02.Name
                     ' Axes 0 and 1 share their reference values, as do axes 3 and 2. The second
                     ' axis copies from the first after it is set, so both hold the same converted
                     ' value.
-                    _probPlot.Axis(0).Ref.MaxHold = GetComboBox02().Text
+                    _probPlot.Axis(0).Ref.MaxHold = ComboBox02.Text
                     _probPlot.Axis(1).Ref.MaxHold = _probPlot.Axis(0).Ref.MaxHold
-                Case GetComboBox03().Name
-                    _probPlot.Axis(0).Ref.MinHold = GetComboBox03().Text
+                Case ComboBox03.Name
+                    _probPlot.Axis(0).Ref.MinHold = ComboBox03.Text
                     _probPlot.Axis(1).Ref.MinHold = _probPlot.Axis(0).Ref.MinHold
-                Case GetComboBoxSlot54().Name
-                    _probPlot.Axis(3).Ref.MaxHold = GetComboBoxSlot54().Text
+                Case ComboBoxSlot54.Name
+                    _probPlot.Axis(3).Ref.MaxHold = ComboBoxSlot54.Text
                     _probPlot.Axis(2).Ref.MaxHold = _probPlot.Axis(3).Ref.MaxHold
-                Case GetComboBoxSlot55().Name
-                    _probPlot.Axis(3).Ref.MinHold = GetComboBoxSlot55().Text
+                Case ComboBoxSlot55.Name
+                    _probPlot.Axis(3).Ref.MinHold = ComboBoxSlot55.Text
                     _probPlot.Axis(2).Ref.MinHold = _probPlot.Axis(3).Ref.MinHold
-                Case GetComboBox062().Name
-                    _probPlot.Axis(0).Ref.MaxLineStr = GetComboBox062().Text
+                Case ComboBox062.Name
+                    _probPlot.Axis(0).Ref.MaxLineStr = ComboBox062.Text
                     _probPlot.Axis(1).Ref.MaxLineStr = _probPlot.Axis(0).Ref.MaxLineStr
-                Case GetComboBox07().Name
-                    _probPlot.Axis(0).Ref.MinLineStr = GetComboBox07().Text
+                Case ComboBox07.Name
+                    _probPlot.Axis(0).Ref.MinLineStr = ComboBox07.Text
                     _probPlot.Axis(1).Ref.MinLineStr = _probPlot.Axis(0).Ref.MinLineStr
-                Case GetComboBox04().Name
-                    _probPlot.Axis(3).Ref.MaxLineStr = GetComboBox04().Text
+                Case ComboBox04.Name
+                    _probPlot.Axis(3).Ref.MaxLineStr = ComboBox04.Text
                     _probPlot.Axis(2).Ref.MaxLineStr = _probPlot.Axis(3).Ref.MaxLineStr
-                Case GetComboBox05().Name
-                    _probPlot.Axis(3).Ref.MinLineStr = GetComboBox05().Text
+                Case ComboBox05.Name
+                    _probPlot.Axis(3).Ref.MinLineStr = ComboBox05.Text
                     _probPlot.Axis(2).Ref.MinLineStr = _probPlot.Axis(3).Ref.MinLineStr
-                Case GetComboBox11().Name
-                    _probPlot.Axis(3).CrossesAxis = GetComboBox11().Text
-                Case GetComboBox10().Name
-                    _probPlot.Axis(2).CrossesAxis = GetComboBox10().Text
-                Case GetComboBox08().Name
-                    _probPlot.Axis(0).CrossesAxis = GetComboBox08().Text
-                Case GetComboBox09().Name
-                    _probPlot.Axis(1).CrossesAxis = GetComboBox09().Text
+                Case ComboBox11.Name
+                    _probPlot.Axis(3).CrossesAxis = ComboBox11.Text
+                Case ComboBox10.Name
+                    _probPlot.Axis(2).CrossesAxis = ComboBox10.Text
+                Case ComboBox08.Name
+                    _probPlot.Axis(0).CrossesAxis = ComboBox08.Text
+                Case ComboBox09.Name
+                    _probPlot.Axis(1).CrossesAxis = ComboBox09.Text
 
 
-                Case GetComboBox19().Name
+                Case ComboBox19.Name
                     ' _counter15 is set before the conversion, so it stays 1 even if CDbl fails.
                     ' Non-numeric or empty text makes CDbl throw, and the exception leaves this
                     ' handler before the redraw.
                     _counter15 = 1
-                    _probPlot.ExLimits.YMin = CDbl(GetComboBox19().Text)
-                Case GetComboBox18().Name
+                    _probPlot.ExLimits.YMin = CDbl(ComboBox19.Text)
+                Case ComboBox18.Name
                     _counter15 = 1
-                    _probPlot.ExLimits.YMax = CDbl(GetComboBox18().Text)
-                Case GetComboBox15().Name
-                    _probPlot.GridLine1(0).Txt = GetComboBox15().Text
+                    _probPlot.ExLimits.YMax = CDbl(ComboBox18.Text)
+                Case ComboBox15.Name
+                    _probPlot.GridLine1(0).Txt = ComboBox15.Text
                     ' Changing any of the four grid line texts rebuilds the extra lines from all
                     ' four. The legend labels are rebuilt only after that, so they see the new
                     ' lines.
                     PlotFormFactory.BuildExtraLines(_probPlot.NumExtraLines, _probPlot.ExtraLines, _probPlot.ExtraLineAddEnds, _probPlot.GridLine1(0), _probPlot.GridLine2(0), _probPlot.GridLine1(1), _probPlot.GridLine2(1))
                     RebuildLegendLabels()
-                Case GetComboBox12().Name
-                    _probPlot.GridLine2(0).Txt = GetComboBox12().Text
+                Case ComboBox12.Name
+                    _probPlot.GridLine2(0).Txt = ComboBox12.Text
                     PlotFormFactory.BuildExtraLines(_probPlot.NumExtraLines, _probPlot.ExtraLines, _probPlot.ExtraLineAddEnds, _probPlot.GridLine1(0), _probPlot.GridLine2(0), _probPlot.GridLine1(1), _probPlot.GridLine2(1))
                     RebuildLegendLabels()
 
-                Case GetComboBox14().Name
-                    _probPlot.GridLine1(1).Txt = GetComboBox14().Text
+                Case ComboBox14.Name
+                    _probPlot.GridLine1(1).Txt = ComboBox14.Text
                     PlotFormFactory.BuildExtraLines(_probPlot.NumExtraLines, _probPlot.ExtraLines, _probPlot.ExtraLineAddEnds, _probPlot.GridLine1(0), _probPlot.GridLine2(0), _probPlot.GridLine1(1), _probPlot.GridLine2(1))
                     RebuildLegendLabels()
-                Case GetComboBox13().Name
-                    _probPlot.GridLine2(1).Txt = GetComboBox13().Text
+                Case ComboBox13.Name
+                    _probPlot.GridLine2(1).Txt = ComboBox13.Text
                     PlotFormFactory.BuildExtraLines(_probPlot.NumExtraLines, _probPlot.ExtraLines, _probPlot.ExtraLineAddEnds, _probPlot.GridLine1(0), _probPlot.GridLine2(0), _probPlot.GridLine1(1), _probPlot.GridLine2(1))
                     RebuildLegendLabels()
             End Select
@@ -137,10 +137,10 @@ Partial Public NotInheritable Class ProbPlotFrm
                             ' e.Index is zero-based and GroupOrder is read from element 1.
                             ' GroupOrder turns the list position into a group number.
                             .GLab(.GroupOrder(e.Index + 1)).Show = 0
-                            get_Panel05().Enabled = False
+                            Panel05.Enabled = False
                         Case Else
                             .GLab(.GroupOrder(e.Index + 1)).Show = 1
-                            get_Panel05().Enabled = True
+                            Panel05.Enabled = True
                     End Select
                 End With
                 StartBackgroundRedraw()
@@ -153,11 +153,11 @@ Partial Public NotInheritable Class ProbPlotFrm
                     Select Case e.NewValue
                         Case CheckState.Unchecked
                             _probPlot.Legend.TLab(ByteLegGroupNo).Show = 0
-                            get_Panel04().Enabled = False
+                            Panel04.Enabled = False
                             GetPanel8().Enabled = False
                         Case Else
                             _probPlot.Legend.TLab(ByteLegGroupNo).Show = 1
-                            get_Panel04().Enabled = True
+                            Panel04.Enabled = True
                             GetPanel8().Enabled = True
                     End Select
                     StartBackgroundRedraw()
@@ -168,10 +168,10 @@ Partial Public NotInheritable Class ProbPlotFrm
                     Select Case e.NewValue
                         Case CheckState.Unchecked
                             _probPlot.Legend.VLab(ByteLegTotLab).Show = 0
-                            get_Panel09().Enabled = False
+                            Panel09.Enabled = False
                         Case Else
                             _probPlot.Legend.VLab(ByteLegTotLab).Show = 1
-                            get_Panel09().Enabled = True
+                            Panel09.Enabled = True
                     End Select
                     StartBackgroundRedraw()
                 End If
@@ -181,10 +181,10 @@ Partial Public NotInheritable Class ProbPlotFrm
                     Select Case e.NewValue
                         Case CheckState.Unchecked
                             _probPlot.Legend.SLab(ByteAxis).Show = 0
-                            get_Panel17().Enabled = False
+                            Panel17.Enabled = False
                         Case Else
                             _probPlot.Legend.SLab(ByteAxis).Show = 1
-                            get_Panel17().Enabled = True
+                            Panel17.Enabled = True
                     End Select
                     StartBackgroundRedraw()
                 End If

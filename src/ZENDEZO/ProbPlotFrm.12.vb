@@ -44,78 +44,78 @@ Partial Public NotInheritable Class ProbPlotFrm
 		ElseIf Snam = SpinNumCalc.Name Then
 			_probPlot.ConfLineIndicator.NumCalcs = CType(SpinNumCalc, NumericUpDown).Value
 
-		ElseIf Snam = GetSpinBox02().Name Then
+		ElseIf Snam = SpinBox02.Name Then
 			' The list position is shifted by one to index Comments. For example, the second item
 			' (SelectedIndex 1) maps to Comments(2). With nothing selected, SelectedIndex is -1
 			' and the index becomes 0.
 			With _probPlot.Labs.Comments(GetCheckedListBox7().SelectedIndex + 1)
 				' Only the entry for the comment's current LayType changes; the values for other
 				' layout types stay as they were.
-				.Rotation(.LayType) = CType(GetSpinBox02(), NumericUpDown).Value
+				.Rotation(.LayType) = CType(SpinBox02, NumericUpDown).Value
 			End With
-		ElseIf Snam = GetSpinBox03().Name Then
+		ElseIf Snam = SpinBox03.Name Then
 			With _probPlot.Labs.Comments(GetCheckedListBox7().SelectedIndex + 1)
-				.ShiftV(.LayType) = CType(GetSpinBox03(), NumericUpDown).Value
+				.ShiftV(.LayType) = CType(SpinBox03, NumericUpDown).Value
 			End With
-		ElseIf Snam = GetSpinBox04().Name Then
+		ElseIf Snam = SpinBox04.Name Then
 			With _probPlot.Labs.Comments(GetCheckedListBox7().SelectedIndex + 1)
-				.ShiftH(.LayType) = CType(GetSpinBox04(), NumericUpDown).Value
+				.ShiftH(.LayType) = CType(SpinBox04, NumericUpDown).Value
 			End With
 
 
-		ElseIf Snam = GetSpinBox32().Name Then
-			_probPlot.PlotData.DataWidth = CType(GetSpinBox32(), NumericUpDown).Value
+		ElseIf Snam = SpinBox32.Name Then
+			_probPlot.PlotData.DataWidth = CType(SpinBox32, NumericUpDown).Value
 
-		ElseIf Snam = GetSpinBox4().Name Then
-			_probPlot.PlotData.DataHeight = CType(GetSpinBox4(), NumericUpDown).Value
+		ElseIf Snam = SpinBox4.Name Then
+			_probPlot.PlotData.DataHeight = CType(SpinBox4, NumericUpDown).Value
 
-		ElseIf Snam = GetSpinBox10().Name Then
-			_probPlot.Legend.MarginInside(0) = CType(GetSpinBox10(), NumericUpDown).Value
+		ElseIf Snam = SpinBox10.Name Then
+			_probPlot.Legend.MarginInside(0) = CType(SpinBox10, NumericUpDown).Value
 
-		ElseIf Snam = GetSpinBox9().Name Then
-			_probPlot.Legend.MarginInside(1) = CType(GetSpinBox9(), NumericUpDown).Value
-		ElseIf Snam = GetSpinBox8().Name Then
-			_probPlot.Legend.MarginInside(2) = CType(GetSpinBox8(), NumericUpDown).Value
-		ElseIf Snam = GetSpinBox7().Name Then
-			_probPlot.Legend.MarginInside(3) = CType(GetSpinBox7(), NumericUpDown).Value
+		ElseIf Snam = SpinBox9.Name Then
+			_probPlot.Legend.MarginInside(1) = CType(SpinBox9, NumericUpDown).Value
+		ElseIf Snam = SpinBox8.Name Then
+			_probPlot.Legend.MarginInside(2) = CType(SpinBox8, NumericUpDown).Value
+		ElseIf Snam = SpinBox7.Name Then
+			_probPlot.Legend.MarginInside(3) = CType(SpinBox7, NumericUpDown).Value
 
-		ElseIf Snam = GetSpinBox62().Name Then
-			_probPlot.Legend.MarginInsideBetweenColumns = CType(GetSpinBox62(), NumericUpDown).Value
+		ElseIf Snam = SpinBox62.Name Then
+			_probPlot.Legend.MarginInsideBetweenColumns = CType(SpinBox62, NumericUpDown).Value
 
-		ElseIf Snam = GetSpinBox6().Name Then
-			_probPlot.Legend.MarginBetweenRowSections = CType(GetSpinBox6(), NumericUpDown).Value
+		ElseIf Snam = SpinBox6.Name Then
+			_probPlot.Legend.MarginBetweenRowSections = CType(SpinBox6, NumericUpDown).Value
 
-		ElseIf Snam = GetSpinBox132().Name Then
-			_probPlot.Legend.MarginInsideBetweenSymText = CType(GetSpinBox132(), NumericUpDown).Value
+		ElseIf Snam = SpinBox132.Name Then
+			_probPlot.Legend.MarginInsideBetweenSymText = CType(SpinBox132, NumericUpDown).Value
 
-		ElseIf Snam = GetSpinBox52().Name Then
-			_probPlot.Legend.Margin(0) = CType(GetSpinBox52(), NumericUpDown).Value
+		ElseIf Snam = SpinBox52.Name Then
+			_probPlot.Legend.Margin(0) = CType(SpinBox52, NumericUpDown).Value
 
-		ElseIf Snam = GetSpinBox3().Name Then
-			_probPlot.Legend.Margin(1) = CType(GetSpinBox3(), NumericUpDown).Value
+		ElseIf Snam = SpinBox3.Name Then
+			_probPlot.Legend.Margin(1) = CType(SpinBox3, NumericUpDown).Value
 
-		ElseIf Snam = GetSpinBox44().Name Then
-			_probPlot.Legend.Margin(2) = CType(GetSpinBox44(), NumericUpDown).Value
+		ElseIf Snam = SpinBox44.Name Then
+			_probPlot.Legend.Margin(2) = CType(SpinBox44, NumericUpDown).Value
 
-		ElseIf Snam = GetSpinBox54().Name Then
-			_probPlot.Legend.Margin(3) = CType(GetSpinBox54(), NumericUpDown).Value
+		ElseIf Snam = SpinBox54.Name Then
+			_probPlot.Legend.Margin(3) = CType(SpinBox54, NumericUpDown).Value
 
-		ElseIf Snam = GetSpinBox14().Name Then
-			_probPlot.Legend.SpacingAfter = CType(GetSpinBox14(), NumericUpDown).Value
+		ElseIf Snam = SpinBox14.Name Then
+			_probPlot.Legend.SpacingAfter = CType(SpinBox14, NumericUpDown).Value
 
-		ElseIf Snam = GetSpinBox22().Name Then
-			_probPlot.Legend.SpacingBefore = CType(GetSpinBox22(), NumericUpDown).Value
+		ElseIf Snam = SpinBox22.Name Then
+			_probPlot.Legend.SpacingBefore = CType(SpinBox22, NumericUpDown).Value
 
-		ElseIf Snam = GetSpinBox2().Name Then
-			_probPlot.Legend.ShiftV = CType(GetSpinBox2(), NumericUpDown).Value
+		ElseIf Snam = SpinBox2.Name Then
+			_probPlot.Legend.ShiftV = CType(SpinBox2, NumericUpDown).Value
 
-		ElseIf Snam = GetSpinBox12().Name Then
-			_probPlot.Legend.ShiftH = CType(GetSpinBox12(), NumericUpDown).Value
+		ElseIf Snam = SpinBox12.Name Then
+			_probPlot.Legend.ShiftH = CType(SpinBox12, NumericUpDown).Value
 
 			'     CaseII objects need to save values to indicated case to visual properties
-		ElseIf Snam = GetSpinBox122().Name Then
+		ElseIf Snam = SpinBox122.Name Then
 			With _probPlot.Legend.SLab(0)
-				.SymbolSize = CType(GetSpinBox122(), NumericUpDown).Value
+				.SymbolSize = CType(SpinBox122, NumericUpDown).Value
 			End With
 		ElseIf Snam = GetSpinBox11().Name Then
 			' _sLabIndexes maps the shifted list position to an SLab index. SLab(0) is set only by
@@ -125,57 +125,57 @@ Partial Public NotInheritable Class ProbPlotFrm
 			End With
 
 			'     CaseIII objects need to save group number to indicated case to visual properties
-		ElseIf Snam = GetSpinBox13().Name Then
+		ElseIf Snam = SpinBox13.Name Then
 			With _probPlot.Legend.GLab(0)
-				.SymbolSize = CType(GetSpinBox13(), NumericUpDown).Value
+				.SymbolSize = CType(SpinBox13, NumericUpDown).Value
 			End With
-		ElseIf Snam = GetSpinBox013().Name Then
+		ElseIf Snam = SpinBox013.Name Then
 			' GroupOrder turns the displayed list position into the GLab index, so the edit
 			' reaches the group shown, not the one at that raw position.
 			Ind = _probPlot.Legend.GroupOrder(GetCheckedListBox4().SelectedIndex + 1)
 			With _probPlot.Legend.GLab(Ind)
-				.SymbolSize = CType(GetSpinBox013(), NumericUpDown).Value
+				.SymbolSize = CType(SpinBox013, NumericUpDown).Value
 			End With
-		ElseIf Snam = GetSpinBox1().Name Then
+		ElseIf Snam = SpinBox1.Name Then
 			i = _probPlot.Legend.GroupOrder(GetCheckedListBox4().SelectedIndex + 1)
 			With _probPlot.Legend.GLab(i)
-				.VerticalSpace = CType(GetSpinBox1(), NumericUpDown).Value
+				.VerticalSpace = CType(SpinBox1, NumericUpDown).Value
 			End With
 
 			'     CaseIV objects need to save text number to indicated case to visual properties
-		ElseIf Snam = GetSpinBox34().Name Then
+		ElseIf Snam = SpinBox34.Name Then
 			' TLab entries for the selected list item are found through _groupIndexMap. TLab(0)
 			' has its own Width and Length spinners.
 			With _probPlot.Legend.TLab(_groupIndexMap(GetCheckedListBox1().SelectedIndex + 1))
-				.VerticalSpace = CType(GetSpinBox34(), NumericUpDown).Value
+				.VerticalSpace = CType(SpinBox34, NumericUpDown).Value
 			End With
 
 			'     CaseV objects need to save axis number to indicated case to visual properties
-		ElseIf Snam = GetSpinBox43().Name Then
+		ElseIf Snam = SpinBox43.Name Then
 			' VLab entries are found through _vLabIndexes. VLab(0) has its own Width and Length
 			' spinners.
 			With _probPlot.Legend.VLab(_vLabIndexes(GetCheckedListBox3().SelectedIndex + 1))
-				.VerticalSpace = CType(GetSpinBox43(), NumericUpDown).Value
+				.VerticalSpace = CType(SpinBox43, NumericUpDown).Value
 			End With
-		ElseIf Snam = GetSpinBox53().Name Then
+		ElseIf Snam = SpinBox53.Name Then
 			With _probPlot.Legend.SLab(_sLabIndexes(GetCheckedListBox2().SelectedIndex + 1))
-				.VerticalSpace = CType(GetSpinBox53(), NumericUpDown).Value
+				.VerticalSpace = CType(SpinBox53, NumericUpDown).Value
 			End With
-		ElseIf Snam = GetSpinBox5().Name Then
+		ElseIf Snam = SpinBox5.Name Then
 			With _probPlot.Legend.TLab(0)
-				.Width = CType(GetSpinBox5(), NumericUpDown).Value
+				.Width = CType(SpinBox5, NumericUpDown).Value
 			End With
-		ElseIf Snam = GetSpinBox23().Name Then
+		ElseIf Snam = SpinBox23.Name Then
 			With _probPlot.Legend.TLab(_groupIndexMap(GetCheckedListBox1().SelectedIndex + 1))
-				.Width = CType(GetSpinBox23(), NumericUpDown).Value
+				.Width = CType(SpinBox23, NumericUpDown).Value
 			End With
-		ElseIf Snam = GetSpinBox42().Name Then
+		ElseIf Snam = SpinBox42.Name Then
 			With _probPlot.Legend.TLab(0)
-				.Length = CType(GetSpinBox42(), NumericUpDown).Value
+				.Length = CType(SpinBox42, NumericUpDown).Value
 			End With
-		ElseIf Snam = GetSpinBox33().Name Then
+		ElseIf Snam = SpinBox33.Name Then
 			With _probPlot.Legend.TLab(_groupIndexMap(GetCheckedListBox1().SelectedIndex + 1))
-				.Length = CType(GetSpinBox33(), NumericUpDown).Value
+				.Length = CType(SpinBox33, NumericUpDown).Value
 			End With
 
 		ElseIf Snam = SpinBox03.Name Then
@@ -196,38 +196,38 @@ Partial Public NotInheritable Class ProbPlotFrm
 			End With
 
 			'Plot Details Margins changes
-		ElseIf Snam = GetSpinBox012().Name Then
+		ElseIf Snam = SpinBox012.Name Then
 			' Spinner names do not follow index order: 042 sets Margin(0), 032 sets Margin(1), 012
 			' sets Margin(2) and 022 sets Margin(3).
-			_probPlot.PlotData.Margin(2) = CType(GetSpinBox012(), NumericUpDown).Value
+			_probPlot.PlotData.Margin(2) = CType(SpinBox012, NumericUpDown).Value
 
-		ElseIf Snam = GetSpinBox022().Name Then
-			_probPlot.PlotData.Margin(3) = CType(GetSpinBox022(), NumericUpDown).Value
+		ElseIf Snam = SpinBox022.Name Then
+			_probPlot.PlotData.Margin(3) = CType(SpinBox022, NumericUpDown).Value
 
-		ElseIf Snam = GetSpinBox042().Name Then
-			_probPlot.PlotData.Margin(0) = CType(GetSpinBox042(), NumericUpDown).Value
+		ElseIf Snam = SpinBox042.Name Then
+			_probPlot.PlotData.Margin(0) = CType(SpinBox042, NumericUpDown).Value
 
-		ElseIf Snam = GetSpinBox032().Name Then
-			_probPlot.PlotData.Margin(1) = CType(GetSpinBox032(), NumericUpDown).Value
+		ElseIf Snam = SpinBox032.Name Then
+			_probPlot.PlotData.Margin(1) = CType(SpinBox032, NumericUpDown).Value
 
 			'Background color (BC)
-		ElseIf Snam = GetSpinBoxNcSlot21().Name Then
-			_probPlot.PlotData.BackgroundTransparency = CType(GetSpinBoxNcSlot21(), NumericUpDown).Value
+		ElseIf Snam = SpinBoxNcSlot21.Name Then
+			_probPlot.PlotData.BackgroundTransparency = CType(SpinBoxNcSlot21, NumericUpDown).Value
 
-		ElseIf Snam = GetSpinBoxNcSlot20().Name Then
-			_probPlot.PlotData.InteriorTransparency = CType(GetSpinBoxNcSlot20(), NumericUpDown).Value
+		ElseIf Snam = SpinBoxNcSlot20.Name Then
+			_probPlot.PlotData.InteriorTransparency = CType(SpinBoxNcSlot20, NumericUpDown).Value
 
-		ElseIf Snam = GetSpinBoxNcSlot30().Name Then
-			_probPlot.Legend.Transparency = CType(GetSpinBoxNcSlot30(), NumericUpDown).Value
+		ElseIf Snam = SpinBoxNcSlot30.Name Then
+			_probPlot.Legend.Transparency = CType(SpinBoxNcSlot30, NumericUpDown).Value
 
-		ElseIf Snam = GetSpinBox63().Name Then
+		ElseIf Snam = SpinBox63.Name Then
 			' Only the two extraction-limit spinners set _counter15 to 1; every other branch
 			' leaves it unchanged.
 			_counter15 = 1
-			_probPlot.ExLimits.NumGroups = CType(GetSpinBox63(), NumericUpDown).Value
-		ElseIf Snam = GetSpinBox01().Name Then
+			_probPlot.ExLimits.NumGroups = CType(SpinBox63, NumericUpDown).Value
+		ElseIf Snam = SpinBox01.Name Then
 			_counter15 = 1
-			_probPlot.ExLimits.NumPointsPerGroup = CType(GetSpinBox01(), NumericUpDown).Value
+			_probPlot.ExLimits.NumPointsPerGroup = CType(SpinBox01, NumericUpDown).Value
 
 		End If
 

@@ -15,103 +15,103 @@ Partial Public NotInheritable Class ProbPlotFrm
         ' Each button sets both Inside and Position, and Position values repeat across the two
         ' Inside groups, so the pair together identifies the placement.
         Select Case CType(sender, RadioButton).Name
-            Case GetRadioButton13().Name
+            Case RadioButton13.Name
                 _probPlot.Legend.Inside = 0
                 _probPlot.Legend.Position = 0
 
-            Case GetRadioButton12().Name
+            Case RadioButton12.Name
                 _probPlot.Legend.Inside = 0
                 _probPlot.Legend.Position = 1
 
-            Case GetRadioButton11().Name
+            Case RadioButton11.Name
                 _probPlot.Legend.Inside = 0
                 _probPlot.Legend.Position = 2
 
-            Case GetRadioButton10().Name
+            Case RadioButton10.Name
                 _probPlot.Legend.Inside = 0
                 _probPlot.Legend.Position = 3
 
-            Case GetRadioButton9().Name
+            Case RadioButton9.Name
                 _probPlot.Legend.Inside = 0
                 _probPlot.Legend.Position = 4
 
-            Case GetRadioButton8().Name
+            Case RadioButton8.Name
                 _probPlot.Legend.Inside = 0
                 _probPlot.Legend.Position = 5
 
-            Case GetRadioButton42().Name
+            Case RadioButton42.Name
                 _probPlot.Legend.Inside = 0
                 _probPlot.Legend.Position = 6
 
-            Case GetRadioButton32().Name
+            Case RadioButton32.Name
                 _probPlot.Legend.Inside = 0
                 _probPlot.Legend.Position = 7
 
-            Case GetRadioButton2().Name
+            Case RadioButton2.Name
                 _probPlot.Legend.Inside = 0
                 _probPlot.Legend.Position = 8
 
-            Case GetRadioButton7().Name
+            Case RadioButton7.Name
                 _probPlot.Legend.Inside = 0
                 _probPlot.Legend.Position = 9
 
-            Case GetRadioButton6().Name
+            Case RadioButton6.Name
                 _probPlot.Legend.Inside = 0
                 _probPlot.Legend.Position = 10
 
-            Case GetRadioButton5().Name
+            Case RadioButton5.Name
                 _probPlot.Legend.Inside = 0
                 _probPlot.Legend.Position = 11
 
-            Case GetRadioButton4().Name
+            Case RadioButton4.Name
                 _probPlot.Legend.Inside = 0
                 _probPlot.Legend.Position = 13
 
-            Case GetRadioButton3().Name
+            Case RadioButton3.Name
                 _probPlot.Legend.Inside = 0
                 _probPlot.Legend.Position = 14
 
-            Case GetRadioButton22().Name
+            Case RadioButton22.Name
                 _probPlot.Legend.Inside = 0
                 _probPlot.Legend.Position = 15
 
-            Case GetRadioButton1().Name
+            Case RadioButton1.Name
                 _probPlot.Legend.Inside = 0
                 _probPlot.Legend.Position = 16
 
-            Case GetRadioButton14().Name
+            Case RadioButton14.Name
                 _probPlot.Legend.Inside = 1
                 _probPlot.Legend.Position = 0
 
-            Case GetRadioButton07().Name
+            Case RadioButton07.Name
                 _probPlot.Legend.Inside = 1
                 _probPlot.Legend.Position = 1
 
-            Case GetRadioButton06().Name
+            Case RadioButton06.Name
                 _probPlot.Legend.Inside = 1
                 _probPlot.Legend.Position = 2
 
-            Case GetRadioButton02().Name
+            Case RadioButton02.Name
                 _probPlot.Legend.Inside = 1
                 _probPlot.Legend.Position = 3
 
-            Case GetRadioButton01().Name
+            Case RadioButton01.Name
                 _probPlot.Legend.Inside = 1
                 _probPlot.Legend.Position = 4
 
-            Case GetRadioButton142().Name
+            Case RadioButton142.Name
                 _probPlot.Legend.Inside = 1
                 _probPlot.Legend.Position = 5
 
-            Case GetRadioButton05().Name
+            Case RadioButton05.Name
                 _probPlot.Legend.Inside = 1
                 _probPlot.Legend.Position = 7
 
-            Case GetRadioButton04().Name
+            Case RadioButton04.Name
                 _probPlot.Legend.Inside = 1
                 _probPlot.Legend.Position = 12
 
-            Case GetRadioButton03().Name
+            Case RadioButton03.Name
                 _probPlot.Legend.Inside = 1
                 _probPlot.Legend.Position = 10
         End Select
@@ -141,72 +141,72 @@ Partial Public NotInheritable Class ProbPlotFrm
             Case ComboBox02.Name
                 _probPlot.Legend.SLabColorSource = ComboBox02.SelectedIndex
 
-            Case GetDistributionComboBox().Name
-                _probPlot.Legend.ActiveOnlyIfMultiGroups = GetDistributionComboBox().SelectedIndex
+            Case DistributionComboBox.Name
+                _probPlot.Legend.ActiveOnlyIfMultiGroups = DistributionComboBox.SelectedIndex
 
-            Case GetComboBox16().Name
+            Case ComboBox16.Name
                 ' The list row is shifted by one into _groupIndexMap to find the TLab entry; with
                 ' no row selected SelectedIndex is -1 and entry 0 of the map is read.
                 N = _groupIndexMap(GetCheckedListBox1().SelectedIndex + 1)
-                _probPlot.Legend.TLab(N).ShowSymbols = GetComboBox16().SelectedIndex
+                _probPlot.Legend.TLab(N).ShowSymbols = ComboBox16.SelectedIndex
 
-            Case GetComboBox22().Name
+            Case ComboBox22.Name
                 i = _groupIndexMap(GetCheckedListBox1().SelectedIndex + 1)
-                _probPlot.Legend.TLab(i).LabelOrder = GetComboBox22().SelectedIndex
+                _probPlot.Legend.TLab(i).LabelOrder = ComboBox22.SelectedIndex
 
-            Case GetComboBox43().Name
-                _probPlot.Legend.EntryDirection = GetComboBox43().SelectedIndex
+            Case ComboBox43.Name
+                _probPlot.Legend.EntryDirection = ComboBox43.SelectedIndex
 
-            Case GetComboBox3().Name
-                _probPlot.Legend.NumColumns = GetComboBox3().SelectedIndex
+            Case ComboBox3.Name
+                _probPlot.Legend.NumColumns = ComboBox3.SelectedIndex
 
-            Case GetComboBox33().Name
-                _probPlot.Legend.TLabColorSource = GetComboBox33().SelectedIndex
+            Case ComboBox33.Name
+                _probPlot.Legend.TLabColorSource = ComboBox33.SelectedIndex
 
-            Case GetComboBox23().Name
-                _probPlot.Legend.TLabWidthSource = GetComboBox23().SelectedIndex
-                ' GetPanel7() is editable only when the width source is not 0.
+            Case ComboBox23.Name
+                _probPlot.Legend.TLabWidthSource = ComboBox23.SelectedIndex
+                ' Panel7 is editable only when the width source is not 0.
                 If _probPlot.Legend.TLabWidthSource = 0 Then
-                    GetPanel7().Enabled = False
+                    Panel7.Enabled = False
                 Else
-                    GetPanel7().Enabled = True
+                    Panel7.Enabled = True
                 End If
 
-            Case GetComboBox17().Name
-                _probPlot.Legend.GLabColorSource = GetComboBox17().SelectedIndex
+            Case ComboBox17.Name
+                _probPlot.Legend.GLabColorSource = ComboBox17.SelectedIndex
 
-            Case GetComboBox2().Name
-                _probPlot.Legend.GLabUseActualSymSize = GetComboBox2().SelectedIndex
+            Case ComboBox2.Name
+                _probPlot.Legend.GLabUseActualSymSize = ComboBox2.SelectedIndex
 
-            Case GetComboBox32().Name
-                _probPlot.Legend.GLabSymDisplayType = GetComboBox32().SelectedIndex
+            Case ComboBox32.Name
+                _probPlot.Legend.GLabSymDisplayType = ComboBox32.SelectedIndex
 
-            Case GetComboBox5().Name
-                _probPlot.Legend.SLabUseActualSymSize = GetComboBox5().SelectedIndex
+            Case ComboBox5.Name
+                _probPlot.Legend.SLabUseActualSymSize = ComboBox5.SelectedIndex
 
-            Case GetComboBox42().Name
-                _probPlot.Legend.SLabDisplayAsSquares = GetComboBox42().SelectedIndex
+            Case ComboBox42.Name
+                _probPlot.Legend.SLabDisplayAsSquares = ComboBox42.SelectedIndex
 
-            Case GetComboBox1().Name
-                _probPlot.Legend.VertSpacingType = GetComboBox1().SelectedIndex
+            Case ComboBox1.Name
+                _probPlot.Legend.VertSpacingType = ComboBox1.SelectedIndex
 
             Case DropDownRegLineType.Name
                 _probPlot.RegLine.Option1 = DropDownRegLineType.SelectedIndex
 
-            Case GetMethodComboBox().Name
+            Case MethodComboBox.Name
                 ' Distribution is one-based, so list index 0 stores 1 and index 4 stores 5.
-                _probPlot.ProbParams.Distribution = GetMethodComboBox().SelectedIndex + 1
+                _probPlot.ProbParams.Distribution = MethodComboBox.SelectedIndex + 1
                 ' Only distributions 5 and 6 enable the summary panel, each with its own status
                 ' text; every other choice disables it.
                 Select Case _probPlot.ProbParams.Distribution
                     Case 5
                         GetSummaryPanel().Enabled = True
-                        GetStatusLabel().Text = StringTable.ReadString(318884)
+                        StatusLabel.Text = StringTable.ReadString(318884)
                     Case 6
                         GetSummaryPanel().Enabled = True
-                        GetStatusLabel().Text = StringTable.ReadString(318925)
+                        StatusLabel.Text = StringTable.ReadString(318925)
                     Case Else
-                        GetStatusLabel().Text = StringTable.ReadString(318423)
+                        StatusLabel.Text = StringTable.ReadString(318423)
                         GetSummaryPanel().Enabled = False
                 End Select
 

@@ -19,25 +19,25 @@ Partial Public NotInheritable Class ProbPlotFrm
 
         With p
             Select Case .Name
-                Case GetSplitButtonControl31().Name
+                Case SplitButtonControl31.Name
                     ' Each split button sets its own operation code before the edit, so later
                     ' handling knows which fill changed.
                     _operationCode = 44
-                    b = GetSplitButtonControl31()
+                    b = SplitButtonControl31
                     PlotRenderer3.EditFill(b, _probPlot.PlotData.BackgroundFill, FormTypeIndex)
                     ' The button is stored back through its setter after EditFill has had the
                     ' chance to repaint it.
-                    SetSplitButtonControl31(CType(b, SplitButton))
-                Case GetSplitButtonControl30().Name
+                    SplitButtonControl31 = CType(b, SplitButton)
+                Case SplitButtonControl30.Name
                     _operationCode = 45
-                    b = GetSplitButtonControl30()
+                    b = SplitButtonControl30
                     PlotRenderer3.EditFill(b, _probPlot.PlotData.InteriorFill, FormTypeIndex)
-                    SetSplitButtonControl30(CType(b, SplitButton))
-                Case GetSplitButtonSlot32().Name
+                    SplitButtonControl30 = CType(b, SplitButton)
+                Case SplitButtonSlot32.Name
                     _operationCode = 43
-                    b = GetSplitButtonSlot32()
+                    b = SplitButtonSlot32
                     PlotRenderer3.EditFill(b, _probPlot.Legend.Fill, FormTypeIndex)
-                    SetSplitButtonSlot32(CType(b, SplitButton))
+                    SplitButtonSlot32 = CType(b, SplitButton)
             End Select
         End With
 
@@ -160,10 +160,10 @@ Partial Public NotInheritable Class ProbPlotFrm
         With _probPlot.Legend
             If Check = False Then
                 .GLab(GroupOrder).Show = 0
-                get_Panel05().Enabled = False
+                Panel05.Enabled = False
             Else
                 .GLab(GroupOrder).Show = 1
-                get_Panel05().Enabled = True
+                Panel05.Enabled = True
             End If
 
             If .GLab(GroupOrder).CustomFont = 0 Then
@@ -208,12 +208,12 @@ Partial Public NotInheritable Class ProbPlotFrm
                 GetCheckBox5().Checked = True
             End If
 
-            GetTextBox1().Text = .GLab(GroupOrder).TxT.Text
-            GetTextBox22().Text = .GLab(GroupOrder).Title.Text
+            TextBox1.Text = .GLab(GroupOrder).TxT.Text
+            TextBox22.Text = .GLab(GroupOrder).Title.Text
             ' NumericUpDown.Value throws if the stored size or spacing is outside the spin box's
             ' Minimum to Maximum range.
-            GetSpinBox013().Value = .GLab(GroupOrder).SymbolSize
-            GetSpinBox1().Value = .GLab(GroupOrder).VerticalSpace
+            SpinBox013.Value = .GLab(GroupOrder).SymbolSize
+            SpinBox1.Value = .GLab(GroupOrder).VerticalSpace
         End With
 
     End Sub
@@ -237,13 +237,13 @@ Partial Public NotInheritable Class ProbPlotFrm
                 GetPanel042().Enabled = True
             End If
 
-            GetTextBox04().Text = .X1
-            GetTextBox02().Text = .X2
-            GetTextBox03().Text = .Y1
-            GetTextBox01().Text = .Y2
-            Dim lineButton As SplitButton = GetSplitButton012()
+            TextBox04.Text = .X1
+            TextBox02.Text = .X2
+            TextBox03.Text = .Y1
+            TextBox01.Text = .Y2
+            Dim lineButton As SplitButton = SplitButton012
             PlotRenderer3.DrawLinePreview(0, lineButton, .Line)
-            SetSplitButton013(lineButton)
+            SplitButton012 = lineButton
         End With
 
     End Sub
@@ -271,11 +271,11 @@ Partial Public NotInheritable Class ProbPlotFrm
             GetTextBox05().Text = .Text
             ' Location, rotation and shifts are stored per layout type, and only the slot for the
             ' comment's current LayType is shown.
-            GetTextBox07().Text = .LocationV(.LayType)
-            GetTextBox06().Text = .LocationH(.LayType)
-            GetSpinBox02().Value = .Rotation(.LayType)
-            GetSpinBox03().Value = .ShiftV(.LayType)
-            GetSpinBox04().Value = .ShiftH(.LayType)
+            TextBox07.Text = .LocationV(.LayType)
+            TextBox06.Text = .LocationH(.LayType)
+            SpinBox02.Value = .Rotation(.LayType)
+            SpinBox03.Value = .ShiftV(.LayType)
+            SpinBox04.Value = .ShiftH(.LayType)
             StartBackgroundRedraw()
         End With
 
@@ -311,17 +311,17 @@ Partial Public NotInheritable Class ProbPlotFrm
             ' The combo is refilled before its Text is set further down. Setting the text first
             ' would leave the stored text replaced or unmatched.
             ChartHelpers.FillComboFromDelimited(cbo, c(N - 1))
-            SetComboBox4(CType(cbo, ComboBoxNC))
+            ComboBox4 = CType(cbo, ComboBoxNC)
 
             With _probPlot.Legend
                 r = N
                 If m = False Then
                     .TLab(r).Show = 0
-                    get_Panel04().Enabled = False
+                    Panel04.Enabled = False
                     GetPanel8().Enabled = False
                 Else
                     .TLab(r).Show = 1
-                    get_Panel04().Enabled = True
+                    Panel04.Enabled = True
                     GetPanel8().Enabled = True
                 End If
 
@@ -361,9 +361,9 @@ Partial Public NotInheritable Class ProbPlotFrm
                     GetCheckBox62().Checked = True
                 End If
 
-                GetComboBox16().SelectedIndex = .TLab(r).ShowSymbols
-                GetComboBox22().SelectedIndex = .TLab(r).LabelOrder
-                GetTextBox12().Text = .TLab(r).CombiningText
+                ComboBox16.SelectedIndex = .TLab(r).ShowSymbols
+                ComboBox22.SelectedIndex = .TLab(r).LabelOrder
+                TextBox12.Text = .TLab(r).CombiningText
 
                 If .TLab(r).NewColumn = 0 Then
                     GetCheckBox42().Checked = False
@@ -377,11 +377,11 @@ Partial Public NotInheritable Class ProbPlotFrm
                     GetCheckBox6().Checked = True
                 End If
 
-                GetTextBox3().Text = .TLab(r).Title.Text
+                TextBox3.Text = .TLab(r).Title.Text
                 GetComboBox4().Text = .TLab(r).TxT.Text
-                GetSpinBox23().Value = .TLab(r).Width
-                GetSpinBox33().Value = .TLab(r).Length
-                GetSpinBox34().Value = .TLab(r).VerticalSpace
+                SpinBox23.Value = .TLab(r).Width
+                SpinBox33.Value = .TLab(r).Length
+                SpinBox34.Value = .TLab(r).VerticalSpace
                 StartBackgroundRedraw()
             End With
         End If
@@ -405,21 +405,21 @@ Partial Public NotInheritable Class ProbPlotFrm
                 ' Here the panel follows the stored Show flag, and nothing is written back from
                 ' the list.
                 If .Show = 0 Then
-                    get_Panel09().Enabled = False
+                    Panel09.Enabled = False
                 Else
-                    get_Panel09().Enabled = True
+                    Panel09.Enabled = True
                 End If
 
                 If .CustomFont = 0 Then
-                    get_CheckBox04().Checked = False
+                    CheckBox04.Checked = False
                 Else
-                    get_CheckBox04().Checked = True
+                    CheckBox04.Checked = True
                 End If
 
                 If .CustomLayout = 0 Then
-                    get_CheckBox03().Checked = False
+                    CheckBox03.Checked = False
                 Else
-                    get_CheckBox03().Checked = True
+                    CheckBox03.Checked = True
                 End If
 
                 If .CustomTitle = 0 Then
@@ -429,15 +429,15 @@ Partial Public NotInheritable Class ProbPlotFrm
                 End If
 
                 If .CustomWidth = 0 Then
-                    get_CheckBox02().Checked = False
+                    CheckBox02.Checked = False
                 Else
-                    get_CheckBox02().Checked = True
+                    CheckBox02.Checked = True
                 End If
 
                 If .CustomLength = 0 Then
-                    get_CheckBox01().Checked = False
+                    CheckBox01.Checked = False
                 Else
-                    get_CheckBox01().Checked = True
+                    CheckBox01.Checked = True
                 End If
 
                 If .NewColumn = 0 Then
@@ -452,11 +452,11 @@ Partial Public NotInheritable Class ProbPlotFrm
                     GetCheckBox7().Checked = True
                 End If
 
-                get_TextBox01().Text = .TxT.Text
-                GetTextBox062().Text = .Title.Text
-                get_SpinBox02().Value = .Width
-                get_SpinBox01().Value = .Length
-                GetSpinBox43().Value = .VerticalSpace
+                TextBox01.Text = .TxT.Text
+                TextBox062.Text = .Title.Text
+                SpinBox02.Value = .Width
+                SpinBox01.Value = .Length
+                SpinBox43.Value = .VerticalSpace
             End With
 
         End If
@@ -477,22 +477,22 @@ Partial Public NotInheritable Class ProbPlotFrm
             With _probPlot.Legend.SLab(N)
                 If r = False Then
                     .Show = 0
-                    get_Panel17().Enabled = False
+                    Panel17.Enabled = False
                 Else
                     .Show = 1
-                    get_Panel17().Enabled = True
+                    Panel17.Enabled = True
                 End If
 
                 If .CustomFont = 0 Then
-                    get_CheckBox06().Checked = False
+                    CheckBox06.Checked = False
                 Else
-                    get_CheckBox06().Checked = True
+                    CheckBox06.Checked = True
                 End If
 
                 If .CustomLayout = 0 Then
-                    get_CheckBox05().Checked = False
+                    CheckBox05.Checked = False
                 Else
-                    get_CheckBox05().Checked = True
+                    CheckBox05.Checked = True
                 End If
 
                 If .CustomTitle = 0 Then
@@ -507,8 +507,8 @@ Partial Public NotInheritable Class ProbPlotFrm
                     GetCheckBox73().Checked = True
                 End If
 
-                GetTextBox2().Text = .TxT.Text
-                GetTextBox11().Text = .Title.Text
+                TextBox2.Text = .TxT.Text
+                TextBox11.Text = .Title.Text
                 ' A stored size of 0 or less is replaced by 100 and saved into the label, so a
                 ' later read sees 100.
                 If .SymbolSize > 0 Then
@@ -529,7 +529,7 @@ Partial Public NotInheritable Class ProbPlotFrm
                     GetCheckBox8().Checked = True
                 End If
 
-                GetSpinBox53().Value = .VerticalSpace
+                SpinBox53.Value = .VerticalSpace
                 ' Runs only after the label's fields are loaded, because it acts on the legend as
                 ' now loaded.
                 If _flagFour = False Then
@@ -560,8 +560,8 @@ Partial Public NotInheritable Class ProbPlotFrm
         Else
             GetPanel07().Enabled = True
         End If
-        GetTextBox09().Text = c.LocationX
-        GetTextBox08().Text = c.LocationY
+        TextBox09.Text = c.LocationX
+        TextBox08.Text = c.LocationY
         PlotFormFactory.DrawSymbolImage(3, _probPlot.ExtraSymbols.Group(N), GetSplitButton022().Image)
 
     End Sub

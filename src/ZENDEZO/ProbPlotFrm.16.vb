@@ -30,11 +30,11 @@ Partial Public NotInheritable Class ProbPlotFrm
         End If
 
         Dim Worker As BackgroundWorker
-        Worker = GetCalculationWorker()
+        Worker = CalculationWorker
 
         RenderProbPlot(PPL1, PPL, Worker)
 
-        SetCalculationWorker(Worker)
+        CalculationWorker = Worker
 
     End Sub
 
@@ -45,9 +45,9 @@ Partial Public NotInheritable Class ProbPlotFrm
             If _flagThree AndAlso WindowState <> FormWindowState.Minimized Then
 
                 Dim PlotPictureBox As PictureBox
-                PlotPictureBox = GetPictureBox01()
+                PlotPictureBox = PictureBox01
                 LoadImageFile(_inputData.SPL.MetaFileName, PlotPictureBox)
-                SetPictureBox01(CType(PlotPictureBox, PictureBoxNC))
+                PictureBox01 = CType(PlotPictureBox, PictureBoxNC)
 
             End If
 

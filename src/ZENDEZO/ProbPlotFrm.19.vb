@@ -56,25 +56,25 @@ Partial Public NotInheritable Class ProbPlotFrm
 		End Select
 
 		If _counter11 = 0 Then
-			GetButtonSlot17().Enabled = False
+			ButtonSlot17.Enabled = False
 		Else
-			GetButtonSlot17().Enabled = True
+			ButtonSlot17.Enabled = True
 		End If
 		If _counter12 = 0 Then
-			GetButtonSlot18().Enabled = False
+			ButtonSlot18.Enabled = False
 		Else
-			GetButtonSlot18().Enabled = True
+			ButtonSlot18.Enabled = True
 		End If
 
 		If _counter13 = 0 Then
-			GetButtonSlot29().Enabled = False
+			ButtonSlot29.Enabled = False
 		Else
-			GetButtonSlot29().Enabled = True
+			ButtonSlot29.Enabled = True
 		End If
 		If _counter14 = 0 Then
-			GetButtonSlot34().Enabled = False
+			ButtonSlot34.Enabled = False
 		Else
-			GetButtonSlot34().Enabled = True
+			ButtonSlot34.Enabled = True
 		End If
 
 	End Sub

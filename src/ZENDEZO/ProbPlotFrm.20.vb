@@ -16,31 +16,31 @@ Partial Public NotInheritable Class ProbPlotFrm
         If Not _flagThree Then
             ' Each call made while _flagThree is False attaches another handler to every button,
             ' so LegendPositionChanged would then run once per attachment.
-            AddHandler GetRadioButton13().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton12().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton11().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton42().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton14().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton07().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton06().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton7().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton32().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton05().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton04().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton03().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton6().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton2().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton02().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton01().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton142().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton5().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton10().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton9().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton8().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton4().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton3().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton22().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButton1().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton13.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton12.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton11.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton42.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton14.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton07.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton06.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton7.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton32.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton05.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton04.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton03.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton6.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton2.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton02.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton01.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton142.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton5.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton10.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton9.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton8.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton4.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton3.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton22.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButton1.CheckedChanged, AddressOf LegendPositionChanged
         End If
 
 
@@ -50,59 +50,59 @@ Partial Public NotInheritable Class ProbPlotFrm
             Case 0
                 Select Case _probPlot.Legend.Position
                     Case 0
-                        GetRadioButton13().Checked = True
+                        RadioButton13.Checked = True
                     Case 1
-                        GetRadioButton12().Checked = True
+                        RadioButton12.Checked = True
                     Case 2
-                        GetRadioButton11().Checked = True
+                        RadioButton11.Checked = True
                     Case 3
-                        GetRadioButton10().Checked = True
+                        RadioButton10.Checked = True
                     Case 4
-                        GetRadioButton9().Checked = True
+                        RadioButton9.Checked = True
                     Case 5
-                        GetRadioButton8().Checked = True
+                        RadioButton8.Checked = True
                     Case 6
-                        GetRadioButton42().Checked = True
+                        RadioButton42.Checked = True
                     Case 7
-                        GetRadioButton32().Checked = True
+                        RadioButton32.Checked = True
                     Case 8
-                        GetRadioButton2().Checked = True
+                        RadioButton2.Checked = True
                     Case 9
-                        GetRadioButton7().Checked = True
+                        RadioButton7.Checked = True
                     Case 10
-                        GetRadioButton6().Checked = True
+                        RadioButton6.Checked = True
                     Case 11
-                        GetRadioButton5().Checked = True
+                        RadioButton5.Checked = True
                     Case 13
-                        GetRadioButton4().Checked = True
+                        RadioButton4.Checked = True
                     Case 14
-                        GetRadioButton3().Checked = True
+                        RadioButton3.Checked = True
                     Case 15
-                        GetRadioButton22().Checked = True
+                        RadioButton22.Checked = True
                     Case 16
-                        GetRadioButton1().Checked = True
+                        RadioButton1.Checked = True
 
                 End Select
             Case 1
                 Select Case _probPlot.Legend.Position
                     Case 0
-                        GetRadioButton14().Checked = True
+                        RadioButton14.Checked = True
                     Case 1
-                        GetRadioButton07().Checked = True
+                        RadioButton07.Checked = True
                     Case 2
-                        GetRadioButton06().Checked = True
+                        RadioButton06.Checked = True
                     Case 3
-                        GetRadioButton02().Checked = True
+                        RadioButton02.Checked = True
                     Case 4
-                        GetRadioButton01().Checked = True
+                        RadioButton01.Checked = True
                     Case 5
-                        GetRadioButton142().Checked = True
+                        RadioButton142.Checked = True
                     Case 7
-                        GetRadioButton05().Checked = True
+                        RadioButton05.Checked = True
                     Case 10
-                        GetRadioButton03().Checked = True
+                        RadioButton03.Checked = True
                     Case 12
-                        GetRadioButton04().Checked = True
+                        RadioButton04.Checked = True
 
                 End Select
         End Select
@@ -203,30 +203,30 @@ Partial Public NotInheritable Class ProbPlotFrm
                 Select Case _probPlot.Axis(2).Scale
                     Case 1
                         GetSummaryPanel().Enabled = False
-                        GetApplyButton().Enabled = True
-                        GetResetButton().Enabled = True
+                        ApplyButton.Enabled = True
+                        ResetButton.Enabled = True
                 End Select
 
 
             Case 1
                 ' Axis 0 and 1 always get the same scale. With no selection, the scale becomes 0
                 ' and neither branch below runs.
-                _probPlot.Axis(0).Scale = get_DropDownScaleY().SelectedIndex + 1
-                _probPlot.Axis(1).Scale = get_DropDownScaleY().SelectedIndex + 1
+                _probPlot.Axis(0).Scale = DropDownScaleY.SelectedIndex + 1
+                _probPlot.Axis(1).Scale = DropDownScaleY.SelectedIndex + 1
 
 
                 Select Case _probPlot.Axis(1).Scale
 
                     Case 1
-                        get_PanelNC29().Enabled = False
-                        GetNextButton().Enabled = True
-                        GetPreviousButton().Enabled = True
+                        PanelNC29.Enabled = False
+                        NextButton.Enabled = True
+                        PreviousButton.Enabled = True
 
 
                     Case 2
-                        get_PanelNC29().Enabled = True
-                        GetNextButton().Enabled = False
-                        GetPreviousButton().Enabled = False
+                        PanelNC29.Enabled = True
+                        NextButton.Enabled = False
+                        PreviousButton.Enabled = False
 
                 End Select
 
@@ -239,7 +239,7 @@ Partial Public NotInheritable Class ProbPlotFrm
 
     Private Sub FillOrderList(ByVal SelectIndex As Integer)
 
-        GetListBoxSlot48().Items.Clear()
+        ListBoxSlot48.Items.Clear()
         Dim CheckOrder As Integer = _probPlot.NumOrder
         ' The array holds NumOrder + 1 elements, but 19 slots (0..18) are filled, so NumOrder must
         ' be at least 18. Every Order(i) must lie within 0..18.
@@ -265,11 +265,11 @@ Partial Public NotInheritable Class ProbPlotFrm
         OrderAxisOpt(17) = StringTable.ReadString(63376)
         OrderAxisOpt(18) = StringTable.ReadString(24508)
         For i = 0 To CheckOrder
-            GetListBoxSlot48().Items.Add(OrderAxisOpt(_probPlot.Order(i)))
+            ListBoxSlot48.Items.Add(OrderAxisOpt(_probPlot.Order(i)))
         Next i
 
         ' SelectIndex must be -1 or a valid row, or the ListBox throws.
-        GetListBoxSlot48().SelectedIndex = SelectIndex
+        ListBoxSlot48.SelectedIndex = SelectIndex
 
     End Sub
 
@@ -277,7 +277,7 @@ Partial Public NotInheritable Class ProbPlotFrm
     Private Sub FillLegendEntryList(ByVal SelectIndex As Integer)
 
 
-        GetListBoxSlot41().Items.Clear()
+        ListBoxSlot41.Items.Clear()
         ' NumEntryOrder must be at least 3, and each EntryOrder value must lie within 0..3.
         Dim OrderNames(_probPlot.Legend.NumEntryOrder) As String
 
@@ -287,37 +287,37 @@ Partial Public NotInheritable Class ProbPlotFrm
         OrderNames(3) = StringTable.ReadString(26815)
 
         For i = 0 To _probPlot.Legend.NumEntryOrder
-            GetListBoxSlot41().Items.Add(OrderNames(_probPlot.Legend.EntryOrder(i)))
+            ListBoxSlot41.Items.Add(OrderNames(_probPlot.Legend.EntryOrder(i)))
         Next i
 
-        GetListBoxSlot41().SelectedIndex = SelectIndex
+        ListBoxSlot41.SelectedIndex = SelectIndex
 
     End Sub
 
     Private Sub FillHorizontalBorderList(ByVal SelectIndex As Integer)
 
-        GetListBox44().Items.Clear()
+        ListBox44.Items.Clear()
 
 
         ' Always exactly four border entries. Each BorderOrderHort value must index _labelTexts3.
         For i = 0 To 3
-            GetListBox44().Items.Add(_labelTexts3(_probPlot.BorderOrderHort(i)))
+            ListBox44.Items.Add(_labelTexts3(_probPlot.BorderOrderHort(i)))
         Next i
 
-        GetListBox44().SelectedIndex = SelectIndex
+        ListBox44.SelectedIndex = SelectIndex
 
     End Sub
 
     Private Sub FillVerticalBorderList(ByVal SelectIndex As Integer)
-        GetListBox39().Items.Clear()
+        ListBox39.Items.Clear()
 
 
         ' Each BorderOrderVert value must index _labelTexts3.
         For i = 0 To 3
-            GetListBox39().Items.Add(_labelTexts3(_probPlot.BorderOrderVert(i)))
+            ListBox39.Items.Add(_labelTexts3(_probPlot.BorderOrderVert(i)))
         Next i
 
-        GetListBox39().SelectedIndex = SelectIndex
+        ListBox39.SelectedIndex = SelectIndex
 
     End Sub
 
@@ -331,7 +331,7 @@ Partial Public NotInheritable Class ProbPlotFrm
         OldNumber = _groupIndexMap(GetCheckedListBox1().SelectedIndex + 1)
         GetCheckedListBox1().Items.Clear()
         ComboInd = 0
-        get_Panel04().Enabled = False
+        Panel04.Enabled = False
         GetPanel8().Enabled = False
 
 
@@ -417,7 +417,7 @@ Partial Public NotInheritable Class ProbPlotFrm
 
     Private Sub DisableLegendTitleBox()
 
-        get_Panel09().Enabled = False
+        Panel09.Enabled = False
 
     End Sub
 
@@ -431,7 +431,7 @@ Partial Public NotInheritable Class ProbPlotFrm
 
         If Select1 > 0 Then Select1 = _sLabIndexes(Select1)
 
-        get_Panel17().Enabled = False
+        Panel17.Enabled = False
 
 
         _probPlot.Legend.NumSLab = _probPlot.ExtraSymbols.NumRefs
@@ -465,7 +465,7 @@ Partial Public NotInheritable Class ProbPlotFrm
 
             _counter21 = 0
 
-            Dim Worker As BackgroundWorker = GetCalculationWorker()
+            Dim Worker As BackgroundWorker = CalculationWorker
             Dim Args(1) As Object
             Args(0) = _probPlot
             Args(1) = _inputData

@@ -46,7 +46,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
             ' is filled here, before its Text is set from .TxT further down, so the choices are in
             ' place when the stored text is shown.
             ChartHelpers.FillComboFromDelimited(Combo, T(Count - 1))
-            SetComboC(DirectCast(Combo, RenlevoControls.ComboBoxNC))
+            ComboC = DirectCast(Combo, RenlevoControls.ComboBoxNC)
             With Plot.Legend.TLab(Count)
                 ' The list's check box decides Show here. The stored flag is overwritten, not
                 ' read, and the two panels follow it.
@@ -60,48 +60,48 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
                     GetPanelNc7().Enabled = True '3-18-14
                 End If
                 If .ShowByGroups = 0 Then
-                    GetCheckBox07().Checked = False
+                    CheckBox07.Checked = False
                 Else
-                    GetCheckBox07().Checked = True
+                    CheckBox07.Checked = True
                 End If
                 If .CustomFont = 0 Then
-                    GetCheckBoxB().Checked = False '10-14-03
+                    CheckBoxB.Checked = False '10-14-03
                 Else
-                    GetCheckBoxB().Checked = True '10-14-03
+                    CheckBoxB.Checked = True '10-14-03
                 End If
                 If .CustomLayout = 0 Then
-                    GetCheckBoxA().Checked = False '10-14-03
+                    CheckBoxA.Checked = False '10-14-03
                 Else
-                    GetCheckBoxA().Checked = True '10-14-03
+                    CheckBoxA.Checked = True '10-14-03
                 End If
                 If .CustomTitle = 0 Then
-                    GetCheckBoxNc7().Checked = False '10-14-03
+                    CheckBoxNc7.Checked = False '10-14-03
                 Else
-                    GetCheckBoxNc7().Checked = True '10-14-03
+                    CheckBoxNc7.Checked = True '10-14-03
                 End If
                 If .CustomWidth = 0 Then
-                    GetCheckBoxD().Checked = False '10-14-03
+                    CheckBoxD.Checked = False '10-14-03
                 Else
-                    GetCheckBoxD().Checked = True '10-14-03
+                    CheckBoxD.Checked = True '10-14-03
                 End If
                 If .CustomLength = 0 Then
-                    GetCheckBoxC().Checked = False '10-14-03
+                    CheckBoxC.Checked = False '10-14-03
                 Else
-                    GetCheckBoxC().Checked = True '10-14-03
+                    CheckBoxC.Checked = True '10-14-03
                 End If
                 GetComboBoxNc12().SelectedIndex = .ShowSymbols
                 GetComboBoxNc2().SelectedIndex = .LabelOrder
 
                 GetTextBoxNc1().Text = .CombiningText
                 If .NewColumn = 0 Then
-                    GetCheckBoxNc3().Checked = False '9-15-04
+                    CheckBoxNc3.Checked = False '9-15-04
                 Else
-                    GetCheckBoxNc3().Checked = True '9-15-04
+                    CheckBoxNc3.Checked = True '9-15-04
                 End If
                 If .ShowVertSpace = 0 Then
-                    GetCheckBoxNc4().Checked = False '7-30-08
+                    CheckBoxNc4.Checked = False '7-30-08
                 Else
-                    GetCheckBoxNc4().Checked = True '7-30-08
+                    CheckBoxNc4.Checked = True '7-30-08
                 End If
                 GetTextBoxNc2().Text = .Title.Text
                 GetComboC().Text = .TxT.Text '3-11-23
@@ -140,39 +140,39 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
                     GetPanelP().Enabled = True '3-18-14
                 End If
                 If .CustomFont = 0 Then
-                    GetCheckBox043().Checked = False  '10-14-03
+                    CheckBox043.Checked = False  '10-14-03
                 Else
-                    GetCheckBox043().Checked = True  '10-14-03
+                    CheckBox043.Checked = True  '10-14-03
                 End If
                 If .CustomLayout = 0 Then
-                    GetCheckBox033().Checked = False  '10-14-03
+                    CheckBox033.Checked = False  '10-14-03
                 Else
-                    GetCheckBox033().Checked = True  '10-14-03
+                    CheckBox033.Checked = True  '10-14-03
                 End If
                 If .CustomTitle = 0 Then
-                    GetCheckBoxNc8().Checked = False  '10-14-03
+                    CheckBoxNc8.Checked = False  '10-14-03
                 Else
-                    GetCheckBoxNc8().Checked = True  '10-14-03
+                    CheckBoxNc8.Checked = True  '10-14-03
                 End If
                 If .CustomWidth = 0 Then
-                    GetCheckBox022().Checked = False  '10-14-03
+                    CheckBox022.Checked = False  '10-14-03
                 Else
-                    GetCheckBox022().Checked = True  '10-14-03
+                    CheckBox022.Checked = True  '10-14-03
                 End If
                 If .CustomLength = 0 Then
-                    GetCheckBox01().Checked = False  '10-14-03
+                    CheckBox01.Checked = False  '10-14-03
                 Else
-                    GetCheckBox01().Checked = True  '10-14-03
+                    CheckBox01.Checked = True  '10-14-03
                 End If
                 If .NewColumn = 0 Then
-                    GetCheckBox09().Checked = False '9-15-04
+                    CheckBox09.Checked = False '9-15-04
                 Else
-                    GetCheckBox09().Checked = True '9-15-04
+                    CheckBox09.Checked = True '9-15-04
                 End If
                 If .ShowVertSpace = 0 Then
-                    GetCheckBoxNc5().Checked = False '7-30-08
+                    CheckBoxNc5.Checked = False '7-30-08
                 Else
-                    GetCheckBoxNc5().Checked = True '7-30-08
+                    CheckBoxNc5.Checked = True '7-30-08
                 End If
                 GetTextBox01().Text = .TxT.Text
                 GetTextBoxNc3().Text = .Title.Text
@@ -205,24 +205,24 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
                     GetPanel062().Enabled = True '3-18-14
                 End If
                 If .CustomFont = 0 Then
-                    GetCheckBox06().Checked = False  '10-14-03
+                    CheckBox06.Checked = False  '10-14-03
                 Else
-                    GetCheckBox06().Checked = True  '10-14-03
+                    CheckBox06.Checked = True  '10-14-03
                 End If
                 If .CustomLayout = 0 Then
-                    GetCheckBox052().Checked = False  '10-14-03
+                    CheckBox052.Checked = False  '10-14-03
                 Else
-                    GetCheckBox052().Checked = True  '10-14-03
+                    CheckBox052.Checked = True  '10-14-03
                 End If
                 If .CustomTitle = 0 Then
-                    GetScatterCheckBox1().Checked = False  '10-14-03
+                    ScatterCheckBox1.Checked = False  '10-14-03
                 Else
-                    GetScatterCheckBox1().Checked = True  '10-14-03
+                    ScatterCheckBox1.Checked = True  '10-14-03
                 End If
                 If .CustomSize = 0 Then
-                    GetCheckBox11().Checked = False  '10-14-03
+                    CheckBox11.Checked = False  '10-14-03
                 Else
-                    GetCheckBox11().Checked = True  '10-14-03
+                    CheckBox11.Checked = True  '10-14-03
                 End If
                 GetTextBox02().Text = .TxT.Text
                 GetTextBoxNc4().Text = .Title.Text
@@ -235,14 +235,14 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
                     GetSpinBox03().Value = CDec(.SymbolSize)
                 End If
                 If .NewColumn = 0 Then
-                    GetCheckBox102().Checked = False '9-15-04
+                    CheckBox102.Checked = False '9-15-04
                 Else
-                    GetCheckBox102().Checked = True '9-15-04
+                    CheckBox102.Checked = True '9-15-04
                 End If
                 If .ShowVertSpace = 0 Then
-                    GetCheckBoxNc6().Checked = False '7-30-08
+                    CheckBoxNc6.Checked = False '7-30-08
                 Else
-                    GetCheckBoxNc6().Checked = True '7-30-08
+                    CheckBoxNc6.Checked = True '7-30-08
                 End If
                 GetSpinBoxNc4().Value = .VerticalSpace
 
@@ -265,13 +265,13 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
         Item = GetCheckedListBoxNc6().SelectedIndex + 1
         With Plot.ExtraSymbols.Ref(Item)
             If .Active = 0 Then '11-11-05
-                get_Panel5().Enabled = False '3-18-14
+                Panel5.Enabled = False '3-18-14
             Else
-                get_Panel5().Enabled = True '3-18-14
+                Panel5.Enabled = True '3-18-14
             End If
-            get_TextBox9().Text = .LocationX
-            get_TextBox8().Text = .LocationY
-            PlotFormFactory.DrawSymbolImage(3, Plot.ExtraSymbols.Group(Item), get_SplitButton2().Image)
+            TextBox9.Text = .LocationX
+            TextBox8.Text = .LocationY
+            PlotFormFactory.DrawSymbolImage(3, Plot.ExtraSymbols.Group(Item), SplitButton2.Image)
         End With
     End Sub
     

@@ -35,12 +35,12 @@ Namespace ZENDEZO
                 AddHandler GetCheckedListBoxNc7().ItemCheck, AddressOf LegendItemCheck
                 ' The cast only selects the Click event declared on Control. All six buttons reach
                 ' OnSharedButtonClick, which has to tell them apart by its sender.
-                AddHandler CType(get_Button1(), Control).Click, AddressOf OnSharedButtonClick
-                AddHandler CType(GetButtonSixth(), Control).Click, AddressOf OnSharedButtonClick
-                AddHandler CType(get_Button4(), Control).Click, AddressOf OnSharedButtonClick
-                AddHandler CType(GetButtonSeventh(), Control).Click, AddressOf OnSharedButtonClick
-                AddHandler CType(get_Button2(), Control).Click, AddressOf OnSharedButtonClick
-                AddHandler CType(GetButtonEighth(), Control).Click, AddressOf OnSharedButtonClick
+                AddHandler CType(Button1, Control).Click, AddressOf OnSharedButtonClick
+                AddHandler CType(ButtonSixth, Control).Click, AddressOf OnSharedButtonClick
+                AddHandler CType(Button4, Control).Click, AddressOf OnSharedButtonClick
+                AddHandler CType(ButtonSeventh, Control).Click, AddressOf OnSharedButtonClick
+                AddHandler CType(Button2, Control).Click, AddressOf OnSharedButtonClick
+                AddHandler CType(ButtonEighth, Control).Click, AddressOf OnSharedButtonClick
             End If
 
             ' This block sits outside the guard, so the text is read again on every call. Slots 1
@@ -80,39 +80,39 @@ Namespace ZENDEZO
             Dim txt As TextBoxNC
 
             '45 degree line
-            chk = GetCheckBox22()
+            chk = CheckBox22
             ' Each check box follows the same pattern: get the check box and its paired control,
             ' bind them to the Plot flag, then store both back through their setters. The setter
-            ' names do not always mirror the getter names, for example GetPanel4 with SetPanel42,
+            ' names do not always mirror the getter names, for example Panel4 with SetPanel42,
             ' so keep each setter as written.
             ctl = GetSplitButton1()
             BindCheckBox(chk, ctl, Plot.Line45.Active)
-            SetSplitButton1(DirectCast(ctl, SplitButton))
-            SetCheckBox22(DirectCast(chk, CheckBoxNC))
+            SplitButton1 = DirectCast(ctl, SplitButton)
+            CheckBox22 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBox32()
-            ctl = GetPanel4()
+            chk = CheckBox32
+            ctl = Panel4
             BindCheckBox(chk, ctl, Plot.Line45FillActive)
-            SetPanel42(DirectCast(ctl, PanelNC))
-            SetCheckBox3(DirectCast(chk, CheckBoxNC))
+            Panel4 = DirectCast(ctl, PanelNC)
+            CheckBox32 = DirectCast(chk, CheckBoxNC)
 
             ' Split button 1 was already passed above as the control paired with the 45-degree
             ' check box; here its line style is bound. Both steps read and store the control
             ' through GetSplitButton1 and SetSplitButton1.
             splitBtn = GetSplitButton1()
             BindLineGroupButton(splitBtn, Plot.Line45.Line)
-            SetSplitButton1(splitBtn)
+            SplitButton1 = splitBtn
 
-            chk = GetCheckBox05()
+            chk = CheckBox05
             BindCheckBox(chk, Plot.NoInt)
-            SetCheckBox05(DirectCast(chk, CheckBoxNC))
+            CheckBox05 = DirectCast(chk, CheckBoxNC)
 
             'Titles
-            chk = GetCheckBox62()
-            ctl = GetPanelNc11()
+            chk = CheckBox62
+            ctl = PanelNC11
             BindCheckBox(chk, ctl, Plot.Labs.Title1(3).Active)
-            SetPanelNc11(DirectCast(ctl, PanelNC))
-            SetCheckBox6(DirectCast(chk, CheckBoxNC))
+            PanelNC11 = DirectCast(ctl, PanelNC)
+            CheckBox62 = DirectCast(chk, CheckBoxNC)
 
             ' Each of the four title combos gets its own item string.
             Dim titleItems1 As String = StringTable.ReadString(349103)
@@ -122,191 +122,191 @@ Namespace ZENDEZO
 
             cbo = GetComboBox8()
             SetComboText(cbo, titleItems1, Plot.Labs.Title1(3).Text)
-            SetComboBox8(cbo)
+            ComboBox8 = cbo
 
-            chk = GetCheckBox72()
-            ctl = GetPanelNc10()
+            chk = CheckBox72
+            ctl = PanelNC10
             BindCheckBox(chk, ctl, Plot.Labs.Title2(3).Active)
-            SetPanelNc102(DirectCast(ctl, PanelNC))
-            SetCheckBox72(DirectCast(chk, CheckBoxNC))
+            PanelNC10 = DirectCast(ctl, PanelNC)
+            CheckBox72 = DirectCast(chk, CheckBoxNC)
 
-            cbo = GetComboBox72()
+            cbo = ComboBox72
             SetComboText(cbo, titleItems2, Plot.Labs.Title2(3).Text)
-            SetComboBox7(cbo)
+            ComboBox72 = cbo
 
-            chk = GetCheckBox9()
-            ctl = GetPanelNc9()
+            chk = CheckBox9
+            ctl = PanelNC9
             BindCheckBox(chk, ctl, Plot.Labs.Title1(2).Active)
-            SetPanelNc92(DirectCast(ctl, PanelNC))
-            SetCheckBox9(DirectCast(chk, CheckBoxNC))
+            PanelNC9 = DirectCast(ctl, PanelNC)
+            CheckBox9 = DirectCast(chk, CheckBoxNC)
 
-            cbo = GetComboBox6()
+            cbo = ComboBox6
             SetComboText(cbo, titleItems3, Plot.Labs.Title1(2).Text)
-            SetComboBox62(cbo)
+            ComboBox6 = cbo
 
-            chk = GetCheckBox8()
-            ctl = GetPanelNc8()
+            chk = CheckBox8
+            ctl = PanelNC8
             BindCheckBox(chk, ctl, Plot.Labs.Title2(2).Active)
-            SetPanelNc8(DirectCast(ctl, PanelNC))
-            SetCheckBox8(DirectCast(chk, CheckBoxNC))
+            PanelNC8 = DirectCast(ctl, PanelNC)
+            CheckBox8 = DirectCast(chk, CheckBoxNC)
 
-            cbo = GetComboBox53()
+            cbo = ComboBox53
             SetComboText(cbo, titleItems4, Plot.Labs.Title2(2).Text)
-            SetComboBox53(cbo)
+            ComboBox53 = cbo
 
-            btn = GetButton42()
+            btn = Button42
             BindButtonClick(btn)
-            SetButton42(DirectCast(btn, ButtonNC))
-            btn = GetButton6()
+            Button42 = DirectCast(btn, ButtonNC)
+            btn = Button6
             BindButtonClick(btn)
-            SetButton62(DirectCast(btn, ButtonNC))
-            btn = GetButton7()
+            Button6 = DirectCast(btn, ButtonNC)
+            btn = Button7
             BindButtonClick(btn)
-            SetButton7(DirectCast(btn, ButtonNC))
-            btn = GetButton5()
+            Button7 = DirectCast(btn, ButtonNC)
+            btn = Button5
             BindButtonClick(btn)
-            SetButton5(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc4()
+            Button5 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc4
             BindButtonClick(btn)
-            SetButtonNc4(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc6()
+            ButtonNc4 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc6
             BindButtonClick(btn)
-            SetButtonNc6(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc5()
+            ButtonNc6 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc5
             BindButtonClick(btn)
-            SetButtonNc5(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc3()
+            ButtonNc5 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc3
             BindButtonClick(btn)
-            SetButtonNc3(DirectCast(btn, ButtonNC))
+            ButtonNc3 = DirectCast(btn, ButtonNC)
 
             'Axis labels
-            chk = GetCheckBox27()
-            ctl = GetPanel33()
+            chk = CheckBox27
+            ctl = Panel33
             ' Axis labels are bound in the order 0, 1, 3, 2, 4. Each check box is tied to its axis
             ' index, not to its place in this list.
             BindCheckBox(chk, ctl, Plot.Axis(0).Label.Active)
-            SetPanel32(DirectCast(ctl, PanelNC))
-            SetCheckBox27(DirectCast(chk, CheckBoxNC))
+            Panel33 = DirectCast(ctl, PanelNC)
+            CheckBox27 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBox26()
-            ctl = GetPanelNc22()
+            chk = CheckBox26
+            ctl = PanelNC22
             BindCheckBox(chk, ctl, Plot.Axis(1).Label.Active)
-            SetPanelNc22(DirectCast(ctl, PanelNC))
-            SetCheckBox26(DirectCast(chk, CheckBoxNC))
+            PanelNC22 = DirectCast(ctl, PanelNC)
+            CheckBox26 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxNc18()
-            ctl = GetPanelNc03()
+            chk = CheckBoxNc18
+            ctl = PanelNc03
             BindCheckBox(chk, ctl, Plot.Axis(3).Label.Active)
-            SetPanelNc03(DirectCast(ctl, PanelNC))
-            SetCheckBoxNc18(DirectCast(chk, CheckBoxNC))
+            PanelNc03 = DirectCast(ctl, PanelNC)
+            CheckBoxNc18 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBox25()
-            ctl = GetPanelNc14()
+            chk = CheckBox25
+            ctl = PanelNC14
             BindCheckBox(chk, ctl, Plot.Axis(2).Label.Active)
-            SetPanelNc14(DirectCast(ctl, PanelNC))
-            SetCheckBox25(DirectCast(chk, CheckBoxNC))
+            PanelNC14 = DirectCast(ctl, PanelNC)
+            CheckBox25 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxSlot47()
-            ctl = GetPanelSlot43()
+            chk = CheckBoxSlot47
+            ctl = PanelSlot43
             BindCheckBox(chk, ctl, Plot.Axis(4).Label.Active)
-            SetPanelSlot43(DirectCast(ctl, PanelNC))
-            SetCheckBoxSlot47(DirectCast(chk, CheckBoxNC))
+            PanelSlot43 = DirectCast(ctl, PanelNC)
+            CheckBoxSlot47 = DirectCast(chk, CheckBoxNC)
 
-            cbo = GetComboBox9()
+            cbo = ComboBox9
             ' Axes 0 and 1 share the _text4 item list, axes 3 and 2 share _text3, and axis 4 uses
             ' _text5.
             SetComboText(cbo, _text4, Plot.Axis(0).Label.Text)
-            SetComboBox9(cbo)
-            cbo = GetComboBoxNc22()
+            ComboBox9 = cbo
+            cbo = ComboBoxNc22
             SetComboText(cbo, _text4, Plot.Axis(1).Label.Text)
-            SetComboBoxNc2(cbo)
-            cbo = GetComboBox10()
+            ComboBoxNc22 = cbo
+            cbo = comboBox10
             SetComboText(cbo, _text3, Plot.Axis(3).Label.Text)
-            SetComboBox10(cbo)
-            cbo = GetComboBoxNc1()
+            comboBox10 = cbo
+            cbo = ComboBoxNc1
             SetComboText(cbo, _text3, Plot.Axis(2).Label.Text)
-            SetComboBoxNc1(cbo)
-            cbo = GetComboBoxSlot45()
+            ComboBoxNc1 = cbo
+            cbo = ComboBoxSlot45
             SetComboText(cbo, _text5, Plot.Axis(4).Label.Text)
-            SetComboBoxSlot45(cbo)
+            ComboBoxSlot45 = cbo
 
-            btn = GetButton8()
+            btn = Button8
             BindButtonClick(btn)
-            SetButton8(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc22()
+            Button8 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc22
             BindButtonClick(btn)
-            SetButtonNc22(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc7()
+            ButtonNc22 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc7
             BindButtonClick(btn)
-            SetButtonNc72(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc13()
+            ButtonNc7 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc13
             BindButtonClick(btn)
-            SetButtonNc13(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc123()
+            ButtonNc13 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc123
             BindButtonClick(btn)
-            SetButtonNc122(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc142()
+            ButtonNc123 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc142
             BindButtonClick(btn)
-            SetButtonNc142(DirectCast(btn, ButtonNC))
-            btn = GetButton9()
+            ButtonNc142 = DirectCast(btn, ButtonNC)
+            btn = Button9
             BindButtonClick(btn)
-            SetButton9(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc1()
+            Button9 = DirectCast(btn, ButtonNC)
+            btn = buttonNc1
             BindButtonClick(btn)
-            SetButtonNc1(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc162()
+            buttonNc1 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc162
             BindButtonClick(btn)
-            SetButtonNc162(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc11()
+            ButtonNc162 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc11
             BindButtonClick(btn)
-            SetButtonNc11(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc10()
+            ButtonNc11 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc10
             BindButtonClick(btn)
-            SetButtonNc10(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc8()
+            ButtonNc10 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc8
             BindButtonClick(btn)
-            SetButtonNc82(DirectCast(btn, ButtonNC))
-            btn = GetButtonSlot46()
+            ButtonNc8 = DirectCast(btn, ButtonNC)
+            btn = ButtonSlot46
             BindButtonClick(btn)
-            SetButtonSlot46(DirectCast(btn, ButtonNC))
-            btn = GetButtonSlot44()
+            ButtonSlot46 = DirectCast(btn, ButtonNC)
+            btn = ButtonSlot44
             BindButtonClick(btn)
-            SetButtonSlot44(DirectCast(btn, ButtonNC))
-            btn = GetButtonSlot29()
+            ButtonSlot44 = DirectCast(btn, ButtonNC)
+            btn = ButtonSlot29
             BindButtonClick(btn)
-            SetButtonSlot29(DirectCast(btn, ButtonNC))
+            ButtonSlot29 = DirectCast(btn, ButtonNC)
 
-            spin = GetSpinBox032()
+            spin = SpinBox032
             BindSpinBoxValue(spin, Plot.MedSmooth.Option1)
-            SetSpinBox033(spin)
+            SpinBox032 = spin
 
             'Data labels
-            chk = GetCheckBox42()
-            ctl = GetPanel6()
+            chk = CheckBox42
+            ctl = Panel6
             BindCheckBox(chk, ctl, Plot.DataLabel.Active)
-            SetPanel6(DirectCast(ctl, PanelNC))
-            SetCheckBox42(DirectCast(chk, CheckBoxNC))
+            Panel6 = DirectCast(ctl, PanelNC)
+            CheckBox42 = DirectCast(chk, CheckBoxNC)
 
-            btn = GetButton22()
+            btn = Button22
             BindButtonClick(btn)
-            SetButton2(DirectCast(btn, ButtonNC))
+            Button22 = DirectCast(btn, ButtonNC)
 
             ' DataLabelPosition is used directly as the list index.
-            cbo = GetComboBox7()
+            cbo = ComboBox7
             SetComboIndex(cbo, StringTable.ReadString(350024), Plot.DataLabelPosition)
-            SetComboBox72(cbo)
+            ComboBox7 = cbo
 
-            chk = GetCheckBox5()
+            chk = CheckBox5
             BindCheckBox(chk, Plot.DataLabelOverrideColor)
-            SetCheckBox5(DirectCast(chk, CheckBoxNC))
+            CheckBox5 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBox7()
+            chk = CheckBox7
             BindCheckBox(chk, Plot.FrameDataLabels)
-            SetCheckBox7(DirectCast(chk, CheckBoxNC))
+            CheckBox7 = DirectCast(chk, CheckBoxNC)
 
-            btn = get_Button3()
+            btn = Button3
             BindButtonClick(btn)
-            set_Button3(DirectCast(btn, ButtonNC))
+            Button3 = DirectCast(btn, ButtonNC)
 
             'Comments
             FillCommentList(0)
@@ -314,24 +314,24 @@ Namespace ZENDEZO
             ' list. Location, rotation and shift are indexed by .LayType, so each layout type
             ' keeps its own values and only the current type's values are shown.
             With Plot.Labs.Comments(1)
-                txt = get_TextBox5()
+                txt = TextBox5
                 SetTextBoxValue(0, txt, .Text)
-                set_TextBox5(txt)
-                txt = get_TextBox7()
+                TextBox5 = txt
+                txt = TextBox7
                 SetTextBoxValue(0, txt, .LocationV(.LayType))
-                set_TextBox7(txt)
-                txt = get_TextBox6()
+                TextBox7 = txt
+                txt = TextBox6
                 SetTextBoxValue(0, txt, .LocationH(.LayType))
-                set_TextBox6(txt)
-                spin = get_SpinBox1()
+                TextBox6 = txt
+                spin = SpinBox1
                 BindSpinBoxValue(spin, .Rotation(.LayType))
-                set_SpinBox1(spin)
-                spin = get_SpinBox2()
+                SpinBox1 = spin
+                spin = SpinBox2
                 BindSpinBoxValue(spin, .ShiftV(.LayType))
-                set_SpinBox2(spin)
-                spin = get_SpinBox3()
+                SpinBox2 = spin
+                spin = SpinBox3
                 BindSpinBoxValue(spin, .ShiftH(.LayType))
-                set_SpinBox3(spin)
+                SpinBox3 = spin
             End With
 
             'Panels and log scales
@@ -344,58 +344,58 @@ Namespace ZENDEZO
             ' first item (index 0), and a Scale of 3 selects the third. Only axes 3, 0 and 4 get
             ' these panel-count, log-format and log-base lists; axes 1 and 2 have none here.
             SetComboIndex(cbo, panelCountItems, Plot.Axis(3).Scale - 1)
-            SetScatterComboBox1(cbo)
+            ScatterComboBox1 = cbo
             cbo = GetComboBoxFirst()
             SetComboIndex(cbo, panelCountItems, Plot.Axis(0).Scale - 1)
-            SetComboBoxFirst(cbo)
-            cbo = GetComboBoxSlot49()
+            ComboBoxFirst = cbo
+            cbo = ComboBoxSlot49
             SetComboIndex(cbo, panelCountItems, Plot.Axis(4).Scale - 1)
-            SetComboBoxSlot49(cbo)
+            ComboBoxSlot49 = cbo
 
-            cbo = GetScatterComboBox3()
+            cbo = ScatterComboBox3
             SetComboIndex(cbo, logFormatItems, Plot.Axis(3).LogFormat)
-            SetScatterComboBox3(cbo)
-            cbo = GetComboBoxThird()
+            ScatterComboBox3 = cbo
+            cbo = ComboBoxThird
             SetComboIndex(cbo, logFormatItems, Plot.Axis(0).LogFormat)
-            SetComboBoxThird(cbo)
-            cbo = GetComboBoxSlot53()
+            ComboBoxThird = cbo
+            cbo = ComboBoxSlot53
             SetComboIndex(cbo, logFormatItems, Plot.Axis(4).LogFormat)
-            SetComboBoxSlot53(cbo)
+            ComboBoxSlot53 = cbo
 
-            cbo = GetScatterComboBox2()
+            cbo = ScatterComboBox2
             SetComboIndex(cbo, logBaseItems, Plot.Axis(3).LogBaseId)
-            SetScatterComboBox2(cbo)
-            cbo = GetComboBoxSecond()
+            ScatterComboBox2 = cbo
+            cbo = ComboBoxSecond
             SetComboIndex(cbo, logBaseItems, Plot.Axis(0).LogBaseId)
-            SetComboBoxSecond(cbo)
-            cbo = GetComboBoxSlot52()
+            ComboBoxSecond = cbo
+            cbo = ComboBoxSlot52
             SetComboIndex(cbo, logBaseItems, Plot.Axis(4).LogBaseId)
-            SetComboBoxSlot52(cbo)
+            ComboBoxSlot52 = cbo
 
             'Reference limits
             Dim refMinItems As String = StringTable.ReadString(59688)
-            cbo = GetComboBoxFifth()
+            cbo = ComboBoxFifth
             ' The reference minimum and maximum lists cover axes 2, 0 and 4 only, and both use one
             ' item string per kind.
             SetComboText(cbo, refMinItems, Plot.Axis(2).Ref.MinHold)
-            SetComboBoxFifth(cbo)
-            cbo = GetComboBoxSeventh()
+            ComboBoxFifth = cbo
+            cbo = ComboBoxSeventh
             SetComboText(cbo, refMinItems, Plot.Axis(0).Ref.MinHold)
-            SetComboBoxSeventh(cbo)
-            cbo = GetComboBoxNc8()
+            ComboBoxSeventh = cbo
+            cbo = ComboBoxNc8
             SetComboText(cbo, refMinItems, Plot.Axis(4).Ref.MinHold)
-            SetComboBoxNc9(cbo)
+            ComboBoxNc8 = cbo
 
             Dim refMaxItems As String = StringTable.ReadString(59763)
-            cbo = GetComboBoxFourth()
+            cbo = ComboBoxFourth
             SetComboText(cbo, refMaxItems, Plot.Axis(2).Ref.MaxHold)
-            SetComboBoxFourth(cbo)
-            cbo = GetComboBoxSixth()
+            ComboBoxFourth = cbo
+            cbo = ComboBoxSixth
             SetComboText(cbo, refMaxItems, Plot.Axis(0).Ref.MaxHold)
-            SetComboBoxSixth(cbo)
-            cbo = GetComboBoxNc6()
+            ComboBoxSixth = cbo
+            cbo = ComboBoxNC6
             SetComboText(cbo, refMaxItems, Plot.Axis(4).Ref.MaxHold)
-            SetComboBoxNc7(cbo)
+            ComboBoxNC6 = cbo
 
             'Crosses Axis Perp Location Combos
             Dim crossesItems As String = StringTable.ReadString(80173)
@@ -406,546 +406,546 @@ Namespace ZENDEZO
             ' in the calls below. cbo and cbo2 swap roles after this call, so each pair is defined
             ' by argument position, not by variable name.
             SplitComboTexts(cbo, cbo2, crossesItems, Plot.Axis(2).CrossesAxis)
-            SetComboBox33(cbo2)
-            SetComboBoxEleventh(cbo)
+            ComboBox3 = cbo2
+            ComboBoxEleventh = cbo
 
-            cbo2 = GetComboBoxTenth()
-            cbo = GetComboBox22()
+            cbo2 = ComboBoxTenth
+            cbo = ComboBox22
             SplitComboTexts(cbo2, cbo, crossesItems, Plot.Axis(3).CrossesAxis)
-            SetComboBox23(cbo)
-            SetComboBoxTenth(cbo2)
+            ComboBox22 = cbo
+            ComboBoxTenth = cbo2
 
             cbo2 = GetComboBoxEighth()
             cbo = GetComboBox4()
             SplitComboTexts(cbo2, cbo, crossesItems, Plot.Axis(0).CrossesAxis)
-            SetComboBox42(cbo)
-            SetComboBoxEighth(cbo2)
+            ComboBox4 = cbo
+            ComboBoxEighth = cbo2
 
-            cbo2 = GetComboBoxNinth()
-            cbo = GetComboBox52()
+            cbo2 = ComboBoxNinth
+            cbo = ComboBox52
             SplitComboTexts(cbo2, cbo, crossesItems, Plot.Axis(1).CrossesAxis)
-            SetComboBox5(cbo)
-            SetComboBoxNinth(cbo2)
+            ComboBox52 = cbo
+            ComboBoxNinth = cbo2
 
             cbo2 = GetComboBoxSlot40()
             cbo = GetComboBoxNC108()
             SplitComboTexts(cbo2, cbo, crossesItems, Plot.Axis(4).CrossesAxis)
-            SetComboBox12(cbo)
-            SetComboBoxSlot40(cbo2)
+            ComboBoxNC108 = cbo
+            ComboBoxSlot40 = cbo2
 
             ' RebuildLegend runs after the crossing-axis combos are filled and before the
             ' axis-line section.
             RebuildLegend()
 
             'Axis lines
-            chk = GetCheckBox29()
-            ctl = GetPanel42()
+            chk = CheckBox29
+            ctl = Panel42
             BindCheckBox(chk, ctl, Plot.Axis(0).Line.Active)
-            SetPanel43(DirectCast(ctl, PanelNC))
-            SetCheckBox29(DirectCast(chk, CheckBoxNC))
+            Panel42 = DirectCast(ctl, PanelNC)
+            CheckBox29 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBox28()
-            ctl = GetPanelNc3()
+            chk = CheckBox28
+            ctl = PanelNC3
             BindCheckBox(chk, ctl, Plot.Axis(1).Line.Active)
-            SetPanelNc3(DirectCast(ctl, PanelNC))
-            SetCheckBox28(DirectCast(chk, CheckBoxNC))
+            PanelNC3 = DirectCast(ctl, PanelNC)
+            CheckBox28 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxNc11()
-            ctl = GetPanelNc13()
+            chk = CheckBoxNc11
+            ctl = PanelNC13
             BindCheckBox(chk, ctl, Plot.Axis(3).Line.Active)
-            SetPanelNc13(DirectCast(ctl, PanelNC))
-            SetCheckBoxNc11(DirectCast(chk, CheckBoxNC))
+            PanelNC13 = DirectCast(ctl, PanelNC)
+            CheckBoxNc11 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxNc10()
-            ctl = GetPanelNc12()
+            chk = CheckBoxNC10
+            ctl = PanelNC12
             BindCheckBox(chk, ctl, Plot.Axis(2).Line.Active)
-            SetPanelNc12(DirectCast(ctl, PanelNC))
-            SetCheckBoxNc10(DirectCast(chk, CheckBoxNC))
+            PanelNC12 = DirectCast(ctl, PanelNC)
+            CheckBoxNC10 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxSlot36()
-            ctl = GetPanelSlot37()
+            chk = CheckBoxSlot36
+            ctl = PanelSlot37
             BindCheckBox(chk, ctl, Plot.Axis(4).Line.Active)
-            SetPanelSlot37(DirectCast(ctl, PanelNC))
-            SetCheckBoxSlot36(DirectCast(chk, CheckBoxNC))
+            PanelSlot37 = DirectCast(ctl, PanelNC)
+            CheckBoxSlot36 = DirectCast(chk, CheckBoxNC)
 
             splitBtn = GetSplitButton01()
             BindLineGroupButton(splitBtn, Plot.Axis(0).Line)
-            SetSplitButton012(splitBtn)
+            SplitButton01 = splitBtn
             splitBtn = GetSplitButton12()
             BindLineGroupButton(splitBtn, Plot.Axis(1).Line)
-            SetSplitButton12(splitBtn)
+            SplitButton12 = splitBtn
             splitBtn = GetSplitButton23()
             BindLineGroupButton(splitBtn, Plot.Axis(3).Line)
-            SetSplitButton2(splitBtn)
+            SplitButton23 = splitBtn
             splitBtn = GetSplitButton023()
             BindLineGroupButton(splitBtn, Plot.Axis(2).Line)
-            SetSplitButton022(splitBtn)
+            SplitButton023 = splitBtn
             splitBtn = GetSplitButtonSlot39()
             BindLineGroupButton(splitBtn, Plot.Axis(4).Line)
-            SetSplitButtonSlot39(splitBtn)
+            SplitButtonSlot39 = splitBtn
 
-            btn = GetScatterButton14()
+            btn = ScatterButton14
             BindButtonClick(btn)
-            SetScatterButton14(DirectCast(btn, ButtonNC))
-            btn = GetScatterButton13()
+            ScatterButton14 = DirectCast(btn, ButtonNC)
+            btn = ScatterButton13
             BindButtonClick(btn)
-            SetScatterButton13(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc12()
+            ScatterButton13 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc12
             BindButtonClick(btn)
-            SetButtonNc133(DirectCast(btn, ButtonNC))
+            ButtonNc12 = DirectCast(btn, ButtonNC)
 
             'Reference lines
-            chk = GetCheckBoxNc09()
-            ctl = GetPanelNc01()
+            chk = CheckBoxNc09
+            ctl = PanelNc01
             BindCheckBox(chk, ctl, Plot.Axis(0).Ref.Active)
-            SetPanelNc01(DirectCast(ctl, PanelNC))
-            SetCheckBoxNc09(DirectCast(chk, CheckBoxNC))
+            PanelNc01 = DirectCast(ctl, PanelNC)
+            CheckBoxNc09 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxNc08()
-            ctl = GetPanelNc42()
+            chk = CheckBoxNc08
+            ctl = PanelNC42
             BindCheckBox(chk, ctl, Plot.Axis(1).Ref.Active)
-            SetPanelNc42(DirectCast(ctl, PanelNC))
-            SetCheckBoxNc08(DirectCast(chk, CheckBoxNC))
+            PanelNC42 = DirectCast(ctl, PanelNC)
+            CheckBoxNc08 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxNc13()
-            ctl = GetPanelNc52()
+            chk = CheckBoxNc13
+            ctl = PanelNC52
             BindCheckBox(chk, ctl, Plot.Axis(3).Ref.Active)
-            SetPanelNc53(DirectCast(ctl, PanelNC))
-            SetCheckBoxNc13(DirectCast(chk, CheckBoxNC))
+            PanelNC52 = DirectCast(ctl, PanelNC)
+            CheckBoxNc13 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxNc12()
-            ctl = GetPanelNc02()
+            chk = CheckBoxNc12
+            ctl = PanelNc02
             BindCheckBox(chk, ctl, Plot.Axis(2).Ref.Active)
-            SetPanelNc02(DirectCast(ctl, PanelNC))
-            SetCheckBoxNc12(DirectCast(chk, CheckBoxNC))
+            PanelNc02 = DirectCast(ctl, PanelNC)
+            CheckBoxNc12 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxSlot31()
-            ctl = GetPanelSlot27()
+            chk = CheckBoxSlot31
+            ctl = PanelSlot27
             BindCheckBox(chk, ctl, Plot.Axis(4).Ref.Active)
-            SetPanelSlot27(DirectCast(ctl, PanelNC))
-            SetCheckBoxSlot31(DirectCast(chk, CheckBoxNC))
+            PanelSlot27 = DirectCast(ctl, PanelNC)
+            CheckBoxSlot31 = DirectCast(chk, CheckBoxNC)
 
-            btn = GetButtonNc04()
+            btn = ButtonNc04
             BindButtonClick(btn)
-            SetButtonNc05(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc152()
+            ButtonNc04 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc152
             BindButtonClick(btn)
-            SetButtonNc15(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc17()
+            ButtonNc152 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc17
             BindButtonClick(btn)
-            SetButtonNc17(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc05()
+            ButtonNc17 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc05
             BindButtonClick(btn)
-            SetButtonNc06(DirectCast(btn, ButtonNC))
-            btn = GetButtonSlot30()
+            ButtonNc05 = DirectCast(btn, ButtonNC)
+            btn = ButtonSlot30
             BindButtonClick(btn)
-            SetButtonSlot30(DirectCast(btn, ButtonNC))
+            ButtonSlot30 = DirectCast(btn, ButtonNC)
             btn = GetButton012()
             BindButtonClick(btn)
-            SetButton013(DirectCast(btn, ButtonNC))
+            Button012 = DirectCast(btn, ButtonNC)
             btn = GetButton022()
             BindButtonClick(btn)
-            SetButton02(DirectCast(btn, ButtonNC))
+            Button022 = DirectCast(btn, ButtonNC)
             btn = GetButton03()
             BindButtonClick(btn)
-            SetButton03(DirectCast(btn, ButtonNC))
+            Button03 = DirectCast(btn, ButtonNC)
             btn = GetButton04()
             BindButtonClick(btn)
-            SetButton042(DirectCast(btn, ButtonNC))
+            Button04 = DirectCast(btn, ButtonNC)
             btn = GetButtonSlot28()
             BindButtonClick(btn)
-            SetButtonSlot28(DirectCast(btn, ButtonNC))
+            ButtonSlot28 = DirectCast(btn, ButtonNC)
 
             'Tick marks
-            chk = GetCheckBoxNc05()
+            chk = CheckBoxNc05
             ' Each tick check box is paired with a button. Those same buttons are bound for clicks
             ' further down, using the same getter and setter pairs.
-            ctl = GetButtonNc02()
+            ctl = ButtonNc02
             BindCheckBox(chk, ctl, Plot.Axis(0).TickMajor.Active)
-            SetButtonNc03(DirectCast(ctl, ButtonNC))
-            SetCheckBoxNc05(DirectCast(chk, CheckBoxNC))
+            ButtonNc02 = DirectCast(ctl, ButtonNC)
+            CheckBoxNc05 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxNc04()
-            ctl = GetButtonNc19()
+            chk = CheckBoxNc04
+            ctl = ButtonNc19
             BindCheckBox(chk, ctl, Plot.Axis(1).TickMajor.Active)
-            SetButtonNc19(DirectCast(ctl, ButtonNC))
-            SetCheckBoxNc04(DirectCast(chk, CheckBoxNC))
+            ButtonNc19 = DirectCast(ctl, ButtonNC)
+            CheckBoxNc04 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxNc07()
-            ctl = GetButtonNc03()
+            chk = CheckBoxNc07
+            ctl = ButtonNc03
             BindCheckBox(chk, ctl, Plot.Axis(0).TickMinor.Active)
-            SetButtonNc04(DirectCast(ctl, ButtonNC))
-            SetCheckBoxNc07(DirectCast(chk, CheckBoxNC))
+            ButtonNc03 = DirectCast(ctl, ButtonNC)
+            CheckBoxNc07 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxNc06()
-            ctl = GetButtonNc18()
+            chk = CheckBoxNc06
+            ctl = ButtonNc18
             BindCheckBox(chk, ctl, Plot.Axis(1).TickMinor.Active)
-            SetButtonNc18(DirectCast(ctl, ButtonNC))
-            SetCheckBoxNc06(DirectCast(chk, CheckBoxNC))
+            ButtonNc18 = DirectCast(ctl, ButtonNC)
+            CheckBoxNc06 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxNc15()
-            ctl = GetButtonNc01()
+            chk = CheckBoxNc15
+            ctl = ButtonNc01
             BindCheckBox(chk, ctl, Plot.Axis(3).TickMajor.Active)
-            SetButtonNc02(DirectCast(ctl, ButtonNC))
-            SetCheckBoxNc15(DirectCast(chk, CheckBoxNC))
+            ButtonNc01 = DirectCast(ctl, ButtonNC)
+            CheckBoxNc15 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxNc14()
-            ctl = GetButtonNc21()
+            chk = CheckBoxNc14
+            ctl = ButtonNc21
             BindCheckBox(chk, ctl, Plot.Axis(2).TickMajor.Active)
-            SetButtonNc21(DirectCast(ctl, ButtonNC))
-            SetCheckBoxNc14(DirectCast(chk, CheckBoxNC))
+            ButtonNc21 = DirectCast(ctl, ButtonNC)
+            CheckBoxNc14 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxNc17()
-            ctl = GetButton102()
+            chk = CheckBoxNc17
+            ctl = Button102
             BindCheckBox(chk, ctl, Plot.Axis(3).TickMinor.Active)
-            SetButtonNc01(DirectCast(ctl, ButtonNC))
-            SetCheckBoxNc17(DirectCast(chk, CheckBoxNC))
+            Button102 = DirectCast(ctl, ButtonNC)
+            CheckBoxNc17 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxNc16()
-            ctl = GetButtonNc20()
+            chk = CheckBoxNc16
+            ctl = ButtonNc20
             BindCheckBox(chk, ctl, Plot.Axis(2).TickMinor.Active)
-            SetButtonNc20(DirectCast(ctl, ButtonNC))
-            SetCheckBoxNc16(DirectCast(chk, CheckBoxNC))
+            ButtonNc20 = DirectCast(ctl, ButtonNC)
+            CheckBoxNc16 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxSlot33()
-            ctl = GetButtonSlot25()
+            chk = CheckBoxSlot33
+            ctl = ButtonSlot25
             BindCheckBox(chk, ctl, Plot.Axis(4).TickMajor.Active)
-            SetButtonSlot25(DirectCast(ctl, ButtonNC))
-            SetCheckBoxSlot33(DirectCast(chk, CheckBoxNC))
+            ButtonSlot25 = DirectCast(ctl, ButtonNC)
+            CheckBoxSlot33 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxSlot23()
-            ctl = GetButtonSlot20()
+            chk = CheckBoxSlot23
+            ctl = ButtonSlot20
             BindCheckBox(chk, ctl, Plot.Axis(4).TickMinor.Active)
-            SetButtonSlot20(DirectCast(ctl, ButtonNC))
-            SetCheckBoxSlot23(DirectCast(chk, CheckBoxNC))
+            ButtonSlot20 = DirectCast(ctl, ButtonNC)
+            CheckBoxSlot23 = DirectCast(chk, CheckBoxNC)
 
             ' These are the buttons paired with the tick-mark check boxes above. The getter and
-            ' setter pairs match the ones used there, for example GetButton102 with SetButtonNc01.
-            btn = GetButtonNc02()
+            ' setter pairs match the ones used there, for example Button102 with SetButtonNc01.
+            btn = ButtonNc02
             BindButtonClick(btn)
-            SetButtonNc03(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc03()
+            ButtonNc02 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc03
             BindButtonClick(btn)
-            SetButtonNc04(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc19()
+            ButtonNc03 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc19
             BindButtonClick(btn)
-            SetButtonNc19(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc18()
+            ButtonNc19 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc18
             BindButtonClick(btn)
-            SetButtonNc18(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc01()
+            ButtonNc18 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc01
             BindButtonClick(btn)
-            SetButtonNc02(DirectCast(btn, ButtonNC))
-            btn = GetButton102()
+            ButtonNc01 = DirectCast(btn, ButtonNC)
+            btn = Button102
             BindButtonClick(btn)
-            SetButtonNc01(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc21()
+            Button102 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc21
             BindButtonClick(btn)
-            SetButtonNc21(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc20()
+            ButtonNc21 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc20
             BindButtonClick(btn)
-            SetButtonNc20(DirectCast(btn, ButtonNC))
-            btn = GetButtonSlot25()
+            ButtonNc20 = DirectCast(btn, ButtonNC)
+            btn = ButtonSlot25
             BindButtonClick(btn)
-            SetButtonSlot25(DirectCast(btn, ButtonNC))
-            btn = GetButtonSlot20()
+            ButtonSlot25 = DirectCast(btn, ButtonNC)
+            btn = ButtonSlot20
             BindButtonClick(btn)
-            SetButtonSlot20(DirectCast(btn, ButtonNC))
-            btn = GetScatterButton11()
+            ButtonSlot20 = DirectCast(btn, ButtonNC)
+            btn = ScatterButton11
             BindButtonClick(btn)
-            SetScatterButton11(DirectCast(btn, ButtonNC))
-            btn = GetScatterButton15()
+            ScatterButton11 = DirectCast(btn, ButtonNC)
+            btn = ScatterButton15
             BindButtonClick(btn)
-            SetScatterButton15(DirectCast(btn, ButtonNC))
-            btn = GetScatterButton12()
+            ScatterButton15 = DirectCast(btn, ButtonNC)
+            btn = ScatterButton12
             BindButtonClick(btn)
-            SetScatterButton12(DirectCast(btn, ButtonNC))
-            btn = GetButtonFirst()
+            ScatterButton12 = DirectCast(btn, ButtonNC)
+            btn = ButtonFirst
             BindButtonClick(btn)
-            SetButtonFirst(DirectCast(btn, ButtonNC))
-            btn = GetButtonSlot26()
+            ButtonFirst = DirectCast(btn, ButtonNC)
+            btn = ButtonSlot26
             BindButtonClick(btn)
-            SetButtonSlot26(DirectCast(btn, ButtonNC))
-            btn = GetButtonSlot21()
+            ButtonSlot26 = DirectCast(btn, ButtonNC)
+            btn = ButtonSlot21
             BindButtonClick(btn)
-            SetButtonSlot21(DirectCast(btn, ButtonNC))
+            ButtonSlot21 = DirectCast(btn, ButtonNC)
 
             'Symbols
-            chk = GetScatterCheckBox2()
-            ctl = GetApplyButton()
+            chk = ScatterCheckBox2
+            ctl = ApplyButton
             BindCheckBox(chk, ctl, Plot.Symbols.ShowSymbols)
-            SetApplyButton(DirectCast(ctl, ButtonNC))
-            SetScatterCheckBox2(DirectCast(chk, CheckBoxNC))
+            ApplyButton = DirectCast(ctl, ButtonNC)
+            ScatterCheckBox2 = DirectCast(chk, CheckBoxNC)
 
             ' ApplyButton was just used as the control paired with ShowSymbols. It is now bound
             ' for clicks and stored again through the same setter.
-            btn = GetApplyButton()
+            btn = ApplyButton
             BindButtonClick(btn)
-            SetApplyButton(DirectCast(btn, ButtonNC))
+            ApplyButton = DirectCast(btn, ButtonNC)
 
             ' Only ExtraSymbols.Ref(1) is loaded into the two location boxes.
             With Plot.ExtraSymbols.Ref(1)
-                txt = get_TextBox9()
+                txt = TextBox9
                 SetTextBoxValue(0, txt, .LocationX)
-                set_TextBox9(txt)
-                txt = get_TextBox8()
+                TextBox9 = txt
+                txt = TextBox8
                 SetTextBoxValue(0, txt, .LocationY)
-                set_TextBox8(txt)
+                TextBox8 = txt
             End With
 
-            ' get_SplitButton2 shows the symbol image for ExtraSymbols.Group(1). GetSplitButton2,
+            ' SplitButton2 shows the symbol image for ExtraSymbols.Group(1). SplitButton2,
             ' used later for the 45-degree fill, is a different accessor with a different setter.
-            splitBtn = get_SplitButton2()
+            splitBtn = SplitButton2
             ApplySymbolImage(splitBtn, Plot.ExtraSymbols.Group(1))
-            set_SplitButton2(splitBtn)
+            SplitButton2 = splitBtn
             FillSymbolGroupList(0)
 
             'Data lines
-            chk = GetCheckBox19()
-            ctl = GetScatterButton6()
+            chk = CheckBox19
+            ctl = ScatterButton6
             ' Data lines are bound in the order 0, 1, 3, 2, 4, 5. Each check box keeps its own
             ' index no matter where it appears here.
             BindCheckBox(chk, ctl, Plot.DataLine(0).Active)
-            SetScatterButton6(DirectCast(ctl, ButtonNC))
-            SetCheckBox19(DirectCast(chk, CheckBoxNC))
+            ScatterButton6 = DirectCast(ctl, ButtonNC)
+            CheckBox19 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBox23()
-            ctl = GetScatterButton4()
+            chk = CheckBox23
+            ctl = ScatterButton4
             BindCheckBox(chk, ctl, Plot.DataLine(1).Active)
-            SetScatterButton4(DirectCast(ctl, ButtonNC))
-            SetCheckBox23(DirectCast(chk, CheckBoxNC))
+            ScatterButton4 = DirectCast(ctl, ButtonNC)
+            CheckBox23 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBox20()
-            ctl = GetScatterButton5()
+            chk = CheckBox20
+            ctl = ScatterButton5
             BindCheckBox(chk, ctl, Plot.DataLine(3).Active)
-            SetScatterButton5(DirectCast(ctl, ButtonNC))
-            SetCheckBox20(DirectCast(chk, CheckBoxNC))
+            ScatterButton5 = DirectCast(ctl, ButtonNC)
+            CheckBox20 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBox24()
-            ctl = GetScatterButton3()
+            chk = CheckBox24
+            ctl = ScatterButton3
             BindCheckBox(chk, ctl, Plot.DataLine(2).Active)
-            SetScatterButton3(DirectCast(ctl, ButtonNC))
-            SetCheckBox24(DirectCast(chk, CheckBoxNC))
+            ScatterButton3 = DirectCast(ctl, ButtonNC)
+            CheckBox24 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxSlot11()
-            ctl = GetButtonSlot8()
+            chk = CheckBoxSlot11
+            ctl = ButtonSlot8
             BindCheckBox(chk, ctl, Plot.DataLine(4).Active)
-            SetButtonSlot8(DirectCast(ctl, ButtonNC))
-            SetCheckBoxSlot11(DirectCast(chk, CheckBoxNC))
+            ButtonSlot8 = DirectCast(ctl, ButtonNC)
+            CheckBoxSlot11 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxSlot12()
-            ctl = GetButtonSlot9()
+            chk = CheckBoxSlot12
+            ctl = ButtonSlot9
             BindCheckBox(chk, ctl, Plot.DataLine(5).Active)
-            SetButtonSlot9(DirectCast(ctl, ButtonNC))
-            SetCheckBoxSlot12(DirectCast(chk, CheckBoxNC))
+            ButtonSlot9 = DirectCast(ctl, ButtonNC)
+            CheckBoxSlot12 = DirectCast(chk, CheckBoxNC)
 
             'Data ticks
-            chk = GetCheckBox18()
-            ctl = GetButtonNc08()
+            chk = CheckBox18
+            ctl = ButtonNc08
             ' Data ticks run 0, 1, 3, 2 and have no entries for 4 or 5, unlike the data lines and
             ' bars.
             BindCheckBox(chk, ctl, Plot.DataTick(0).Active)
-            SetButtonNc08(DirectCast(ctl, ButtonNC))
-            SetCheckBox18(DirectCast(chk, CheckBoxNC))
+            ButtonNc08 = DirectCast(ctl, ButtonNC)
+            CheckBox18 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxNc02()
-            ctl = GetScatterButton2()
+            chk = CheckBoxNc02
+            ctl = ScatterButton2
             BindCheckBox(chk, ctl, Plot.DataTick(1).Active)
-            SetScatterButton2(DirectCast(ctl, ButtonNC))
-            SetCheckBoxNc02(DirectCast(chk, CheckBoxNC))
+            ScatterButton2 = DirectCast(ctl, ButtonNC)
+            CheckBoxNc02 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxNc01()
-            ctl = GetButtonNc06()
+            chk = CheckBoxNc01
+            ctl = ButtonNc06
             BindCheckBox(chk, ctl, Plot.DataTick(3).Active)
-            SetButtonNc07(DirectCast(ctl, ButtonNC))
-            SetCheckBoxNc01(DirectCast(chk, CheckBoxNC))
+            ButtonNc06 = DirectCast(ctl, ButtonNC)
+            CheckBoxNc01 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxNc03()
-            ctl = GetScatterButton1()
+            chk = CheckBoxNc03
+            ctl = ScatterButton1
             BindCheckBox(chk, ctl, Plot.DataTick(2).Active)
-            SetScatterButton1(DirectCast(ctl, ButtonNC))
-            SetCheckBoxNc03(DirectCast(chk, CheckBoxNC))
+            ScatterButton1 = DirectCast(ctl, ButtonNC)
+            CheckBoxNc03 = DirectCast(chk, CheckBoxNC)
 
             'Data bars
-            chk = GetCheckBox14()
-            ctl = GetScatterButton9()
+            chk = CheckBox14
+            ctl = ScatterButton9
             ' Data bars use the same index order as the data lines: 0, 1, 3, 2, 4, 5.
             BindCheckBox(chk, ctl, Plot.DataBar(0).Active)
-            SetScatterButton9(DirectCast(ctl, ButtonNC))
-            SetCheckBox142(DirectCast(chk, CheckBoxNC))
+            ScatterButton9 = DirectCast(ctl, ButtonNC)
+            CheckBox14 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBox15()
-            ctl = GetScatterButton10()
+            chk = CheckBox15
+            ctl = ScatterButton10
             BindCheckBox(chk, ctl, Plot.DataBar(1).Active)
-            SetScatterButton10(DirectCast(ctl, ButtonNC))
-            SetCheckBox15(DirectCast(chk, CheckBoxNC))
+            ScatterButton10 = DirectCast(ctl, ButtonNC)
+            CheckBox15 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBox16()
-            ctl = GetScatterButton8()
+            chk = CheckBox16
+            ctl = ScatterButton8
             BindCheckBox(chk, ctl, Plot.DataBar(3).Active)
-            SetScatterButton8(DirectCast(ctl, ButtonNC))
-            SetCheckBox16(DirectCast(chk, CheckBoxNC))
+            ScatterButton8 = DirectCast(ctl, ButtonNC)
+            CheckBox16 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBox17()
-            ctl = GetScatterButton7()
+            chk = CheckBox17
+            ctl = ScatterButton7
             BindCheckBox(chk, ctl, Plot.DataBar(2).Active)
-            SetScatterButton7(DirectCast(ctl, ButtonNC))
-            SetCheckBox172(DirectCast(chk, CheckBoxNC))
+            ScatterButton7 = DirectCast(ctl, ButtonNC)
+            CheckBox17 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxSlot6()
-            ctl = GetButtonSlot3()
+            chk = CheckBoxSlot6
+            ctl = ButtonSlot3
             BindCheckBox(chk, ctl, Plot.DataBar(4).Active)
-            SetButtonSlot3(DirectCast(ctl, ButtonNC))
-            SetCheckBoxSlot6(DirectCast(chk, CheckBoxNC))
+            ButtonSlot3 = DirectCast(ctl, ButtonNC)
+            CheckBoxSlot6 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxSlot7()
-            ctl = GetButtonSlot4()
+            chk = CheckBoxSlot7
+            ctl = ButtonSlot4
             BindCheckBox(chk, ctl, Plot.DataBar(5).Active)
-            SetButtonSlot4(DirectCast(ctl, ButtonNC))
-            SetCheckBoxSlot7(DirectCast(chk, CheckBoxNC))
+            ButtonSlot4 = DirectCast(ctl, ButtonNC)
+            CheckBoxSlot7 = DirectCast(chk, CheckBoxNC)
 
-            btn = GetScatterButton9()
+            btn = ScatterButton9
             BindButtonClick(btn)
-            SetScatterButton9(DirectCast(btn, ButtonNC))
-            btn = GetScatterButton10()
+            ScatterButton9 = DirectCast(btn, ButtonNC)
+            btn = ScatterButton10
             BindButtonClick(btn)
-            SetScatterButton10(DirectCast(btn, ButtonNC))
-            btn = GetScatterButton8()
+            ScatterButton10 = DirectCast(btn, ButtonNC)
+            btn = ScatterButton8
             BindButtonClick(btn)
-            SetScatterButton8(DirectCast(btn, ButtonNC))
-            btn = GetScatterButton7()
+            ScatterButton8 = DirectCast(btn, ButtonNC)
+            btn = ScatterButton7
             BindButtonClick(btn)
-            SetScatterButton7(DirectCast(btn, ButtonNC))
-            btn = GetButtonSlot3()
+            ScatterButton7 = DirectCast(btn, ButtonNC)
+            btn = ButtonSlot3
             BindButtonClick(btn)
-            SetButtonSlot3(DirectCast(btn, ButtonNC))
-            btn = GetButtonSlot4()
+            ButtonSlot3 = DirectCast(btn, ButtonNC)
+            btn = ButtonSlot4
             BindButtonClick(btn)
-            SetButtonSlot4(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc08()
+            ButtonSlot4 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc08
             BindButtonClick(btn)
-            SetButtonNc08(DirectCast(btn, ButtonNC))
-            btn = GetScatterButton2()
+            ButtonNc08 = DirectCast(btn, ButtonNC)
+            btn = ScatterButton2
             BindButtonClick(btn)
-            SetScatterButton2(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc06()
+            ScatterButton2 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc06
             BindButtonClick(btn)
-            SetButtonNc07(DirectCast(btn, ButtonNC))
-            btn = GetScatterButton1()
+            ButtonNc06 = DirectCast(btn, ButtonNC)
+            btn = ScatterButton1
             BindButtonClick(btn)
-            SetScatterButton1(DirectCast(btn, ButtonNC))
-            btn = GetScatterButton6()
+            ScatterButton1 = DirectCast(btn, ButtonNC)
+            btn = ScatterButton6
             BindButtonClick(btn)
-            SetScatterButton6(DirectCast(btn, ButtonNC))
-            btn = GetScatterButton4()
+            ScatterButton6 = DirectCast(btn, ButtonNC)
+            btn = ScatterButton4
             BindButtonClick(btn)
-            SetScatterButton4(DirectCast(btn, ButtonNC))
-            btn = GetScatterButton5()
+            ScatterButton4 = DirectCast(btn, ButtonNC)
+            btn = ScatterButton5
             BindButtonClick(btn)
-            SetScatterButton5(DirectCast(btn, ButtonNC))
-            btn = GetScatterButton3()
+            ScatterButton5 = DirectCast(btn, ButtonNC)
+            btn = ScatterButton3
             BindButtonClick(btn)
-            SetScatterButton3(DirectCast(btn, ButtonNC))
-            btn = GetButtonSlot8()
+            ScatterButton3 = DirectCast(btn, ButtonNC)
+            btn = ButtonSlot8
             BindButtonClick(btn)
-            SetButtonSlot8(DirectCast(btn, ButtonNC))
-            btn = GetButtonSlot9()
+            ButtonSlot8 = DirectCast(btn, ButtonNC)
+            btn = ButtonSlot9
             BindButtonClick(btn)
-            SetButtonSlot9(DirectCast(btn, ButtonNC))
-            btn = GetButtonThird()
+            ButtonSlot9 = DirectCast(btn, ButtonNC)
+            btn = ButtonThird
             BindButtonClick(btn)
-            SetButtonThird(DirectCast(btn, ButtonNC))
-            btn = GetButtonSecond()
+            ButtonThird = DirectCast(btn, ButtonNC)
+            btn = ButtonSecond
             BindButtonClick(btn)
-            SetButtonSecond(DirectCast(btn, ButtonNC))
-            btn = GetButtonFifth()
+            ButtonSecond = DirectCast(btn, ButtonNC)
+            btn = ButtonFifth
             BindButtonClick(btn)
-            SetButtonFifth(DirectCast(btn, ButtonNC))
-            btn = GetButtonFourth()
+            ButtonFifth = DirectCast(btn, ButtonNC)
+            btn = ButtonFourth
             BindButtonClick(btn)
-            SetButtonFourth(DirectCast(btn, ButtonNC))
-            btn = GetButtonTenth()
+            ButtonFourth = DirectCast(btn, ButtonNC)
+            btn = ButtonTenth
             BindButtonClick(btn)
-            SetButtonTenth(DirectCast(btn, ButtonNC))
-            btn = GetButtonNinth()
+            ButtonTenth = DirectCast(btn, ButtonNC)
+            btn = ButtonNinth
             BindButtonClick(btn)
-            SetButtonNinth(DirectCast(btn, ButtonNC))
-            btn = GetButtonTwelfth()
+            ButtonNinth = DirectCast(btn, ButtonNC)
+            btn = ButtonTwelfth
             BindButtonClick(btn)
-            SetButtonTwelfth(DirectCast(btn, ButtonNC))
-            btn = GetButtonEleventh()
+            ButtonTwelfth = DirectCast(btn, ButtonNC)
+            btn = ButtonEleventh
             BindButtonClick(btn)
-            SetButtonEleventh(DirectCast(btn, ButtonNC))
+            ButtonEleventh = DirectCast(btn, ButtonNC)
 
             FillLegendEntryList(0)
             FillPaintListBox(0)
 
             'Panel
-            chk = GetCheckBox03()
+            chk = CheckBox03
             ctl = GetSplitButton022()
             BindCheckBox(chk, ctl, Plot.PD.ShowBackgroundFrame)
-            SetSplitButton02(DirectCast(ctl, SplitButton))
-            SetCheckBox033(DirectCast(chk, CheckBoxNC))
+            SplitButton022 = DirectCast(ctl, SplitButton)
+            CheckBox03 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBox02()
-            ctl = GetPanel042()
+            chk = CheckBox02
+            ctl = Panel042
             BindCheckBox(chk, ctl, Plot.PD.ShowBackgroundFill)
-            SetPanel042(DirectCast(ctl, PanelNC))
-            SetCheckBox022(DirectCast(chk, CheckBoxNC))
+            Panel042 = DirectCast(ctl, PanelNC)
+            CheckBox02 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBox013()
-            ctl = GetPanel023()
+            chk = CheckBox013
+            ctl = Panel023
             BindCheckBox(chk, ctl, Plot.PD.ShowInteriorFill)
-            SetPanel022(DirectCast(ctl, PanelNC))
-            SetCheckBox01(DirectCast(chk, CheckBoxNC))
+            Panel023 = DirectCast(ctl, PanelNC)
+            CheckBox013 = DirectCast(chk, CheckBoxNC)
 
             splitBtn = GetSplitButton022()
             BindLineGroupButton(splitBtn, Plot.PD.BackgroundFrame)
-            SetSplitButton02(splitBtn)
-            splitBtn = GetSplitButton032()
+            SplitButton022 = splitBtn
+            splitBtn = SplitButton032
             BindFillSplitButton(splitBtn, Plot.PD.BackgroundFill)
-            SetSplitButton03(splitBtn)
-            splitBtn = GetSplitButton012()
+            SplitButton032 = splitBtn
+            splitBtn = SplitButton012
             BindFillSplitButton(splitBtn, Plot.PD.InteriorFill)
-            SetSplitButton01(splitBtn)
-            ' This uses GetSplitButton2, not get_SplitButton2 from the symbol section. It takes
+            SplitButton012 = splitBtn
+            ' This uses SplitButton2, not SplitButton2 from the symbol section. It takes
             ' the 45-degree fill and is stored through SetSplitButton22.
-            splitBtn = GetSplitButton2()
+            splitBtn = SplitButton2
             BindFillSplitButton(splitBtn, Plot.Line45Fill)
-            SetSplitButton22(splitBtn)
+            SplitButton2 = splitBtn
 
-            spin = GetSpinBox08()
+            spin = SpinBox08
             BindSpinBoxValue(spin, Plot.PD.BackgroundTransparency)
-            SetSpinBox08(spin)
-            spin = GetSpinBox07()
+            SpinBox08 = spin
+            spin = SpinBox07
             BindSpinBoxValue(spin, Plot.PD.InteriorTransparency)
-            SetSpinBox07(spin)
-            spin = GetSpinBox14()
+            SpinBox07 = spin
+            spin = SpinBox14
             ' The panel margins are bound in the order 3, 2, 0, 1. Each spin stays tied to its
             ' index, not to its place in this list.
             BindSpinBoxValue(spin, Plot.PD.Margin(3))
-            SetSpinBox14(spin)
-            spin = GetSpinBox13()
+            SpinBox14 = spin
+            spin = SpinBox13
             BindSpinBoxValue(spin, Plot.PD.Margin(2))
-            SetSpinBox13(spin)
-            spin = GetSpinBox122()
+            SpinBox13 = spin
+            spin = SpinBox122
             BindSpinBoxValue(spin, Plot.PD.Margin(0))
-            SetSpinBox12(spin)
-            spin = GetSpinBox11()
+            SpinBox122 = spin
+            spin = SpinBox11
             BindSpinBoxValue(spin, Plot.PD.Margin(1))
-            SetSpinBox11(spin)
-            spin = GetSpinBox09()
+            SpinBox11 = spin
+            spin = SpinBox09
             BindSpinBoxValue(spin, Plot.PD.DataHeight)
-            SetSpinBox09(spin)
-            spin = GetSpinBox10()
+            SpinBox09 = spin
+            spin = SpinBox10
             BindSpinBoxValue(spin, Plot.PD.DataWidth)
-            SetSpinBox10(spin)
+            SpinBox10 = spin
 
             ' These five panels start disabled on every call, whatever the plot settings read
             ' above.
             CType(GetPanelP(), Control).Enabled = False
             CType(GetPanelK(), Control).Enabled = False
-            CType(GetPanelL(), Control).Enabled = False
+            CType(PanelL, Control).Enabled = False
             CType(GetPanelNc7(), Control).Enabled = False
             CType(GetPanel062(), Control).Enabled = False
 
@@ -960,228 +960,228 @@ Namespace ZENDEZO
                 GetCheckedListBoxNc1().SelectedIndex = 0
             End If
 
-            btn = GetButtonNc9()
+            btn = ButtonNc9
             BindButtonClick(btn)
-            SetButtonNc9(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc16()
+            ButtonNc9 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc16
             BindButtonClick(btn)
-            SetButtonNc16(DirectCast(btn, ButtonNC))
+            ButtonNc16 = DirectCast(btn, ButtonNC)
             ' This runs after the group, reference and legend lists are filled and the first
             ' legend entry is selected.
             SyncLegendRadioButtons()
 
             'Legend
-            chk = GetCheckBoxNc2()
-            ctl = GetPanelNc2()
+            chk = CheckBoxNc2
+            ctl = PanelNC2
             BindCheckBox(chk, ctl, Plot.Legend.Label.Active)
-            SetPanelNc2(DirectCast(ctl, PanelNC))
-            SetCheckBoxNc2(DirectCast(chk, CheckBoxNC))
+            PanelNC2 = DirectCast(ctl, PanelNC)
+            CheckBoxNc2 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxNc1()
-            ctl = GetPanelNc32()
+            chk = CheckBoxNc1
+            ctl = PanelNC32
             BindCheckBox(chk, ctl, Plot.Legend.Label2.Active)
-            SetPanelNc32(DirectCast(ctl, PanelNC))
-            SetCheckBoxNc1(DirectCast(chk, CheckBoxNC))
+            PanelNC32 = DirectCast(ctl, PanelNC)
+            CheckBoxNc1 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBox52()
+            chk = CheckBox52
             BindCheckBox(chk, Plot.Legend.Active)
-            SetCheckBox52(DirectCast(chk, CheckBoxNC))
+            CheckBox52 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxNc()
+            chk = CheckBoxNc
             ctl = GetSplitButton()
             BindCheckBox(chk, ctl, Plot.Legend.ShowFrame)
-            SetSplitButton(DirectCast(ctl, SplitButton))
-            SetCheckBoxNc(DirectCast(chk, CheckBoxNC))
+            SplitButton = DirectCast(ctl, SplitButton)
+            CheckBoxNc = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxNcB()
-            ctl = GetPanelNcI()
+            chk = CheckBoxNcB
+            ctl = PanelNcI
             BindCheckBox(chk, ctl, Plot.Legend.ShowFill)
-            SetPanelNcI(DirectCast(ctl, PanelNC))
-            SetCheckBoxNcB(DirectCast(chk, CheckBoxNC))
+            PanelNcI = DirectCast(ctl, PanelNC)
+            CheckBoxNcB = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxNc3()
+            chk = CheckBoxNc3
             BindCheckBox(chk, Plot.Legend.TLab(1).NewColumn)
-            SetCheckBoxNc3(DirectCast(chk, CheckBoxNC))
+            CheckBoxNc3 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBox09()
+            chk = CheckBox09
             BindCheckBox(chk, Plot.Legend.VLab(1).NewColumn)
-            SetCheckBox092(DirectCast(chk, CheckBoxNC))
+            CheckBox09 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBox102()
+            chk = CheckBox102
             BindCheckBox(chk, Plot.Legend.SLab(1).NewColumn)
-            SetCheckBox102(DirectCast(chk, CheckBoxNC))
+            CheckBox102 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxNc4()
-            ctl = GetPanelNc43()
+            chk = CheckBoxNc4
+            ctl = panelNc43
             BindCheckBox(chk, ctl, Plot.Legend.TLab(1).ShowVertSpace)
-            SetPanelNc4(DirectCast(ctl, PanelNC))
-            SetCheckBoxNc4(DirectCast(chk, CheckBoxNC))
+            panelNc43 = DirectCast(ctl, PanelNC)
+            CheckBoxNc4 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxNc5()
-            ctl = GetPanelNc5()
+            chk = CheckBoxNc5
+            ctl = PanelNC5
             BindCheckBox(chk, ctl, Plot.Legend.VLab(1).ShowVertSpace)
-            SetPanelNc52(DirectCast(ctl, PanelNC))
-            SetCheckBoxNc5(DirectCast(chk, CheckBoxNC))
+            PanelNC5 = DirectCast(ctl, PanelNC)
+            CheckBoxNc5 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxNc6()
-            ctl = GetPanelNc6()
+            chk = CheckBoxNc6
+            ctl = PanelNC6
             BindCheckBox(chk, ctl, Plot.Legend.SLab(1).ShowVertSpace)
-            SetPanelNc62(DirectCast(ctl, PanelNC))
-            SetCheckBoxNc6(DirectCast(chk, CheckBoxNC))
+            PanelNC6 = DirectCast(ctl, PanelNC)
+            CheckBoxNc6 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxNc7()
-            ctl = GetPanelNc83()
+            chk = CheckBoxNc7
+            ctl = PanelNC83
             BindCheckBox(chk, ctl, Plot.Legend.TLab(1).CustomTitle)
-            SetPanelNc82(DirectCast(ctl, PanelNC))
-            SetCheckBoxNc7(DirectCast(chk, CheckBoxNC))
+            PanelNC83 = DirectCast(ctl, PanelNC)
+            CheckBoxNc7 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxNc8()
-            ctl = GetPanelNc92()
+            chk = CheckBoxNc8
+            ctl = PanelNC92
             BindCheckBox(chk, ctl, Plot.Legend.VLab(1).CustomTitle)
-            SetPanelNc9(DirectCast(ctl, PanelNC))
-            SetCheckBoxNc8(DirectCast(chk, CheckBoxNC))
+            PanelNC92 = DirectCast(ctl, PanelNC)
+            CheckBoxNc8 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetScatterCheckBox1()
-            ctl = GetPanelNc102()
+            chk = ScatterCheckBox1
+            ctl = PanelNC102
             BindCheckBox(chk, ctl, Plot.Legend.SLab(1).CustomTitle)
-            SetPanelNc10(DirectCast(ctl, PanelNC))
-            SetScatterCheckBox1(DirectCast(chk, CheckBoxNC))
+            PanelNC102 = DirectCast(ctl, PanelNC)
+            ScatterCheckBox1 = DirectCast(chk, CheckBoxNC)
 
             Dim legendTitleItems As String = StringTable.ReadString(60160)
-            cbo2 = GetComboBox43()
+            cbo2 = ComboBox43
             SetComboText(cbo2, legendTitleItems, Plot.Legend.Label.Text)
-            SetComboBox4(cbo2)
-            cbo2 = GetComboBoxNc5()
+            ComboBox43 = cbo2
+            cbo2 = ComboBoxNC5
             SetComboText(cbo2, legendTitleItems, Plot.Legend.Label2.Text)
-            SetComboBoxNc5(cbo2)
+            ComboBoxNC5 = cbo2
 
-            splitBtn = GetSplitButtonB()
+            splitBtn = SplitButtonB
             BindFillSplitButton(splitBtn, Plot.Legend.Fill)
-            SetSplitButtonB(splitBtn)
+            SplitButtonB = splitBtn
             splitBtn = GetSplitButton()
             BindLineGroupButton(splitBtn, Plot.Legend.Frame)
-            SetSplitButton(splitBtn)
+            SplitButton = splitBtn
 
-            btn = GetButton33()
+            btn = Button33
             BindButtonClick(btn)
-            SetButton32(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc2()
+            Button33 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc2
             BindButtonClick(btn)
-            SetButtonNc2(DirectCast(btn, ButtonNC))
-            btn = GetButton013()
+            ButtonNc2 = DirectCast(btn, ButtonNC)
+            btn = Button013
             BindButtonClick(btn)
-            SetButton012(DirectCast(btn, ButtonNC))
-            btn = get_Button()
+            Button013 = DirectCast(btn, ButtonNC)
+            btn = Button
             BindButtonClick(btn)
-            set_Button(DirectCast(btn, ButtonNC))
-            btn = GetButtonB()
+            Button = DirectCast(btn, ButtonNC)
+            btn = ButtonB
             BindButtonClick(btn)
-            SetButtonB(DirectCast(btn, ButtonNC))
-            btn = GetButtonD()
+            ButtonB = DirectCast(btn, ButtonNC)
+            btn = ButtonD
             BindButtonClick(btn)
-            SetButtonD(DirectCast(btn, ButtonNC))
-            btn = GetButtonA()
+            ButtonD = DirectCast(btn, ButtonNC)
+            btn = ButtonA
             BindButtonClick(btn)
-            SetButtonA(DirectCast(btn, ButtonNC))
-            btn = GetButtonC()
+            ButtonA = DirectCast(btn, ButtonNC)
+            btn = ButtonC
             BindButtonClick(btn)
-            SetButtonC(DirectCast(btn, ButtonNC))
-            btn = GetButtonF()
+            ButtonC = DirectCast(btn, ButtonNC)
+            btn = ButtonF
             BindButtonClick(btn)
-            SetButtonF(DirectCast(btn, ButtonNC))
-            btn = GetButton02()
+            ButtonF = DirectCast(btn, ButtonNC)
+            btn = Button02
             BindButtonClick(btn)
-            SetButton022(DirectCast(btn, ButtonNC))
-            btn = GetButtonE()
+            Button02 = DirectCast(btn, ButtonNC)
+            btn = ButtonE
             BindButtonClick(btn)
-            SetButtonE(DirectCast(btn, ButtonNC))
-            btn = GetButton01()
+            ButtonE = DirectCast(btn, ButtonNC)
+            btn = Button01
             BindButtonClick(btn)
-            SetButton01(DirectCast(btn, ButtonNC))
-            btn = GetButtonH()
+            Button01 = DirectCast(btn, ButtonNC)
+            btn = ButtonH
             BindButtonClick(btn)
-            SetButtonH(DirectCast(btn, ButtonNC))
-            btn = GetButton042()
+            ButtonH = DirectCast(btn, ButtonNC)
+            btn = Button042
             BindButtonClick(btn)
-            SetButton04(DirectCast(btn, ButtonNC))
-            btn = GetButtonG()
+            Button042 = DirectCast(btn, ButtonNC)
+            btn = ButtonG
             BindButtonClick(btn)
-            SetButtonG(DirectCast(btn, ButtonNC))
-            btn = GetButton032()
+            ButtonG = DirectCast(btn, ButtonNC)
+            btn = Button032
             BindButtonClick(btn)
-            SetButton032(DirectCast(btn, ButtonNC))
+            Button032 = DirectCast(btn, ButtonNC)
 
             'Example data
-            spin = get_SpinBox()
+            spin = SpinBox
             BindSpinBoxValue(spin, Plot.Ex.NumGroups)
-            set_SpinBox(spin)
-            spin = GetSpinBoxFirst()
+            SpinBox = spin
+            spin = SpinBoxFirst
             BindSpinBoxValue(spin, Plot.Ex.NumPointsPerGroup)
-            SetSpinBoxFirst(spin)
+            SpinBoxFirst = spin
 
             Dim exampleRangeItems As String = StringTable.ReadString(60213)
-            cbo2 = GetComboBoxThirteenth()
+            cbo2 = ComboBoxThirteenth
             ' CStr formats with the current culture, so a stored 0.5 becomes "0.5" or "0,5"
             ' depending on the system's decimal separator. Anything that parses these combos back
             ' into Plot.Ex has to use the same culture.
             SetComboText(cbo2, exampleRangeItems, CStr(Plot.Ex.XMin))
-            SetComboBoxThirteenth(cbo2)
-            cbo2 = GetComboBoxTwelfth()
+            ComboBoxThirteenth = cbo2
+            cbo2 = ComboBoxTwelfth
             SetComboText(cbo2, exampleRangeItems, CStr(Plot.Ex.XMax))
             ' All six example range combos share one item string and are filled from the stored
             ' numbers converted to text.
-            SetComboBoxTwelfth(cbo2)
-            cbo2 = GetLegendComboBox()
+            ComboBoxTwelfth = cbo2
+            cbo2 = LegendComboBox
             SetComboText(cbo2, exampleRangeItems, CStr(Plot.Ex.YMin))
-            SetLegendComboBox(cbo2)
-            cbo2 = GetAxisComboBox()
+            LegendComboBox = cbo2
+            cbo2 = AxisComboBox
             SetComboText(cbo2, exampleRangeItems, CStr(Plot.Ex.YMax))
-            SetAxisComboBox(cbo2)
-            cbo2 = GetComboBox022()
+            AxisComboBox = cbo2
+            cbo2 = ComboBox022
             SetComboText(cbo2, exampleRangeItems, CStr(Plot.Ex.ZMin))
-            SetComboBox02(cbo2)
-            cbo2 = GetComboBox032()
+            ComboBox022 = cbo2
+            cbo2 = ComboBox032
             SetComboText(cbo2, exampleRangeItems, CStr(Plot.Ex.ZMax))
-            SetComboBoxSlot1(cbo2)
+            ComboBox032 = cbo2
 
-            chk = GetCheckBoxFirst()
+            chk = CheckBoxFirst
             ' The three integer-only flags are bound without a paired control.
             BindCheckBox(chk, Plot.Ex.XIntsOnly)
-            SetCheckBoxFirst(DirectCast(chk, CheckBoxNC))
-            chk = GetCheckBoxSecond()
+            CheckBoxFirst = DirectCast(chk, CheckBoxNC)
+            chk = CheckBoxSecond
             BindCheckBox(chk, Plot.Ex.YIntsOnly)
-            SetCheckBoxSecond(DirectCast(chk, CheckBoxNC))
-            chk = GetCheckBox04()
+            CheckBoxSecond = DirectCast(chk, CheckBoxNC)
+            chk = CheckBox04
             BindCheckBox(chk, Plot.Ex.ZIntsOnly)
-            SetCheckBox043(DirectCast(chk, CheckBoxNC))
+            CheckBox04 = DirectCast(chk, CheckBoxNC)
 
-            btn = GetPrimaryButton()
+            btn = PrimaryButton
             BindButtonClick(btn)
-            SetPrimaryButton(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc42()
+            PrimaryButton = DirectCast(btn, ButtonNC)
+            btn = ButtonNc42
             BindButtonClick(btn)
-            SetButtonNc42(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc32()
+            ButtonNc42 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc32
             BindButtonClick(btn)
-            SetButtonNc32(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc62()
+            ButtonNc32 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc62
             BindButtonClick(btn)
-            SetButtonNc62(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc52()
+            ButtonNc62 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc52
             BindButtonClick(btn)
-            SetButtonNc52(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc82()
+            ButtonNc52 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc82
             BindButtonClick(btn)
-            SetButtonNc8(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc72()
+            ButtonNc82 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc72
             BindButtonClick(btn)
-            SetButtonNc7(DirectCast(btn, ButtonNC))
+            ButtonNc72 = DirectCast(btn, ButtonNC)
 
             ' The legend transparency spin is read here, apart from the legend margins further
             ' down.
-            spin = GetSpinBoxNc()
+            spin = SpinBoxNc
             BindSpinBoxValue(spin, Plot.Legend.Transparency)
-            SetSpinBoxNc(spin)
+            SpinBoxNc = spin
 
             Dim groupColorItems As String = StringTable.ReadString(350133)
             Dim colorSourceItems As String = StringTable.ReadString(60469)
@@ -1208,117 +1208,117 @@ Namespace ZENDEZO
             Dim columnCountItems As String = StringTable.ReadString(61201)
             Dim activeOnlyItems As String = StringTable.ReadString(61312)
 
-            cbo2 = GetComboBox03()
+            cbo2 = ComboBox03
             ' actualSizeItems feeds both the GLab and SLab actual-size lists. colorSourceItems is
             ' likewise shared by the TLab and VLab color sources below, so changing one item
             ' string changes both lists.
             SetComboIndex(cbo2, symbolDisplayItems, Plot.Legend.GLabSymDisplayType)
-            SetComboBox03(cbo2)
-            cbo2 = GetComboBox02()
+            ComboBox03 = cbo2
+            cbo2 = ComboBox02
             SetComboIndex(cbo2, actualSizeItems, Plot.Legend.GLabUseActualSymSize)
-            SetComboBox022(cbo2)
-            cbo2 = GetComboBox04()
+            ComboBox02 = cbo2
+            cbo2 = ComboBox04
             SetComboIndex(cbo2, squareItems, Plot.Legend.SLabDisplayAsSquares)
-            SetComboBox04(cbo2)
-            cbo2 = GetComboBox05()
+            ComboBox04 = cbo2
+            cbo2 = ComboBox05
             SetComboIndex(cbo2, actualSizeItems, Plot.Legend.SLabUseActualSymSize)
-            SetComboBox05(cbo2)
+            ComboBox05 = cbo2
             cbo2 = GetComboBoxNc2()
             SetComboIndex(cbo2, labelOrderItems, Plot.Legend.TLab(1).LabelOrder)
-            SetComboBoxNc22(cbo2)
+            ComboBoxNc2 = cbo2
 
             txt = GetTextBoxNc1()
             ' The legend text boxes pass 1 as the first argument to SetTextBoxValue. The comment,
             ' symbol-location and rotation boxes pass 0.
             SetTextBoxValue(1, txt, Plot.Legend.TLab(1).CombiningText)
-            SetTextBoxNc1(txt)
+            TextBoxNc1 = txt
 
-            cbo2 = GetComboBoxNc3()
+            cbo2 = ComboBoxNc3
             ' NumColumns and EntryDirection are used as list indexes with no offset, unlike the
             ' Scale values, which are reduced by one.
             SetComboIndex(cbo2, columnCountItems, Plot.Legend.NumColumns)
-            SetComboBoxNc3(cbo2)
-            cbo2 = GetComboBoxNc4()
+            ComboBoxNc3 = cbo2
+            cbo2 = ComboBoxNC4
             SetComboIndex(cbo2, entryDirectionItems, Plot.Legend.EntryDirection)
-            SetComboBoxNc4(cbo2)
-            cbo2 = GetComboBox013()
+            ComboBoxNC4 = cbo2
+            cbo2 = ComboBox013
             ' Every fill direction is an index into the same item string, read once per call. The
             ' seven fill overlays below therefore offer identical items, and an index valid for
             ' one is valid for all.
             SetComboIndex(cbo2, StringTable.ReadString(61369), Plot.ConnLine.Option1)
-            SetComboBox013(cbo2)
-            cbo2 = GetComboBox23()
+            ComboBox013 = cbo2
+            cbo2 = ComboBox23
             SetComboIndex(cbo2, StringTable.ReadString(61444), Plot.ConnFill.FillDirection)
-            SetComboBox2(cbo2)
-            cbo2 = GetRegFillDirectionCombo()
+            ComboBox23 = cbo2
+            cbo2 = RegFillDirectionCombo
             SetComboIndex(cbo2, StringTable.ReadString(61444), Plot.RegFill.FillDirection)
-            SetRegFillDirectionCombo(cbo2)
-            cbo2 = GetComboBox12()
+            RegFillDirectionCombo = cbo2
+            cbo2 = ComboBox12
             SetComboIndex(cbo2, StringTable.ReadString(61444), Plot.LoessFill.FillDirection)
-            SetComboBox1(cbo2)
-            cbo2 = GetComboBox42()
+            ComboBox12 = cbo2
+            cbo2 = ComboBox42
             SetComboIndex(cbo2, StringTable.ReadString(61444), Plot.MedSmoothFill.FillDirection)
-            SetComboBox43(cbo2)
-            cbo2 = GetComboBox32()
+            ComboBox42 = cbo2
+            cbo2 = ComboBox32
             SetComboIndex(cbo2, StringTable.ReadString(61444), Plot.PolyFill.FillDirection)
-            SetComboBox3(cbo2)
-            cbo2 = GetComboBox5()
+            ComboBox32 = cbo2
+            cbo2 = ComboBox5
             SetComboIndex(cbo2, StringTable.ReadString(61444), Plot.SplineFill.FillDirection)
-            SetComboBox52(cbo2)
-            cbo2 = GetComboBox62()
+            ComboBox5 = cbo2
+            cbo2 = ComboBox62
             SetComboIndex(cbo2, StringTable.ReadString(61444), Plot.Line45FillDirection)
-            SetComboBox6(cbo2)
+            ComboBox62 = cbo2
 
-            spin = GetSpinBox2()
+            spin = SpinBox2
             ' The spin shows the stored value plus one, so a stored Option1 of 0 appears as 1 and
             ' a stored 2 appears as 3. Whatever writes the spin back into Plot.Spline.Option1 has
             ' to subtract one for the value to round-trip.
             BindSpinBoxValue(spin, Plot.Spline.Option1 + 1)
-            SetSpinBox22(spin)
-            spin = GetSpinBox05()
+            SpinBox2 = spin
+            spin = SpinBox05
             BindSpinBoxValue(spin, Plot.Loess.Option1)
-            SetSpinBox05(spin)
-            spin = GetSpinBox1()
+            SpinBox05 = spin
+            spin = SpinBox1
             ' This uses the same one-up offset as the spline spin, so a stored Loess.Option2 of 0
             ' shows as 1. Loess Option1 and Option3, bound around it, are shown exactly as stored.
             BindSpinBoxValue(spin, Plot.Loess.Option2 + 1)
-            SetSpinBox1(spin)
-            spin = GetSpinBox04()
+            SpinBox1 = spin
+            spin = SpinBox04
             BindSpinBoxValue(spin, Plot.Loess.Option3)
-            SetSpinBox04(spin)
-            spin = GetSpinBox06()
+            SpinBox04 = spin
+            spin = SpinBox06
             BindSpinBoxValue(spin, Plot.Loess.NumCalcs)
-            SetSpinBox062(spin)
-            spin = GetSpinBox32()
+            SpinBox06 = spin
+            spin = SpinBox32
             BindSpinBoxValue(spin, Plot.Line45FillTransparency)
-            SetSpinBox3(spin)
+            SpinBox32 = spin
 
-            cbo2 = GetComboBox01()
+            cbo2 = ComboBox01
             SetComboIndex(cbo2, groupColorItems, Plot.Legend.GLabColorSource)
-            SetComboBox01(cbo2)
-            cbo2 = GetComboB()
+            ComboBox01 = cbo2
+            cbo2 = ComboB
             SetComboIndex(cbo2, colorSourceItems, Plot.Legend.TLabColorSource)
-            SetComboB(cbo2)
-            cbo2 = GetComboA()
+            ComboB = cbo2
+            cbo2 = ComboA
             SetComboIndex(cbo2, widthSourceItems, Plot.Legend.TLabWidthSource)
-            SetComboA(cbo2)
+            ComboA = cbo2
             cbo2 = GetComboBoxNc12()
             SetComboIndex(cbo2, showSymbolItems, Plot.Legend.TLab(1).ShowSymbols)
-            SetComboBoxNc12(cbo2)
-            cbo2 = GetComboD()
+            ComboBoxNc12 = cbo2
+            cbo2 = ComboD
             SetComboIndex(cbo2, colorSourceItems, Plot.Legend.VLabColorSource)
-            SetComboD(cbo2)
-            cbo2 = GetComboBox012()
+            ComboD = cbo2
+            cbo2 = ComboBox012
             ' VLabWidthSource has its own item string rather than widthSourceItems, so its index
             ' follows a different list than the TLab width source.
             SetComboIndex(cbo2, StringTable.ReadString(61481), Plot.Legend.VLabWidthSource)
-            SetComboBox012(cbo2)
-            cbo2 = GetComboE()
+            ComboBox012 = cbo2
+            cbo2 = ComboE
             SetComboIndex(cbo2, sizeColorItems, Plot.Legend.SLabColorSource)
-            SetComboE(cbo2)
-            cbo2 = GetViewComboBox()
+            ComboE = cbo2
+            cbo2 = ViewComboBox
             SetComboIndex(cbo2, activeOnlyItems, Plot.Legend.ActiveOnlyIfMultiGroups)
-            SetViewComboBox(cbo2)
+            ViewComboBox = cbo2
 
             ' Both branches set Enabled explicitly, so reloading with a changed width source
             ' updates the panel either way. A width source of 0 disables the panel; any other
@@ -1336,62 +1336,62 @@ Namespace ZENDEZO
 
             spin = GetSpinBoxNc2()
             BindSpinBoxValue(spin, Plot.Legend.TLab(1).VerticalSpace)
-            SetSpinBoxNc2(spin)
+            SpinBoxNc2 = spin
             spin = GetSpinBoxNc3()
             BindSpinBoxValue(spin, Plot.Legend.VLab(1).VerticalSpace)
-            SetSpinBoxNc3(spin)
+            SpinBoxNc3 = spin
             spin = GetSpinBoxNc4()
             BindSpinBoxValue(spin, Plot.Legend.SLab(1).VerticalSpace)
-            SetSpinBoxNc4(spin)
-            spin = get_SpinBox4()
+            SpinBoxNc4 = spin
+            spin = SpinBox4
             ' GLab(0) and SLab(0) hold the symbol sizes shown in these spins, and SLab(1) feeds a
             ' separate spin. Index 0 and index 1 are separate entries, so keep each spin on its
             ' index.
             BindSpinBoxValue(spin, Plot.Legend.GLab(0).SymbolSize)
-            set_SpinBox4(spin)
-            spin = GetSpinBoxNc1()
+            SpinBox4 = spin
+            spin = SpinBoxNc1
             BindSpinBoxValue(spin, Plot.Legend.SLab(0).SymbolSize)
-            SetSpinBoxNc1(spin)
+            SpinBoxNc1 = spin
             spin = GetSpinBox03()
             BindSpinBoxValue(spin, Plot.Legend.SLab(1).SymbolSize)
-            SetSpinBox03(spin)
-            spin = GetSpinD()
+            SpinBox03 = spin
+            spin = SpinD
             BindSpinBoxValue(spin, Plot.Legend.TLab(0).Width)
-            SetSpinD(spin)
+            SpinD = spin
             spin = GetSpinA()
             BindSpinBoxValue(spin, Plot.Legend.TLab(1).Width)
-            SetSpinA(spin)
-            spin = GetSpinC()
+            SpinA = spin
+            spin = SpinC
             BindSpinBoxValue(spin, Plot.Legend.TLab(0).Length)
-            SetSpinC(spin)
+            SpinC = spin
             spin = GetSpinB()
             BindSpinBoxValue(spin, Plot.Legend.TLab(1).Length)
-            SetSpinB(spin)
-            spin = GetSpinBox012()
+            SpinB = spin
+            spin = SpinBox012
             BindSpinBoxValue(spin, Plot.Legend.VLab(0).Width)
-            SetSpinBox01(spin)
-            spin = GetSpinBox02()
+            SpinBox012 = spin
+            spin = SpinBox02
             BindSpinBoxValue(spin, Plot.Legend.VLab(0).Length)
-            SetSpinBox023(spin)
+            SpinBox02 = spin
             spin = GetSpinF()
             BindSpinBoxValue(spin, Plot.Legend.VLab(1).Width)
-            SetSpinF(spin)
+            SpinF = spin
             spin = GetSpinE()
             BindSpinBoxValue(spin, Plot.Legend.VLab(1).Length)
-            SetSpinE(spin)
+            SpinE = spin
 
             txt = GetTextBoxNc2()
             SetTextBoxValue(1, txt, Plot.Legend.TLab(1).Title.Text)
-            SetTextBoxNc2(txt)
+            TextBoxNc2 = txt
             txt = GetTextBoxNc3()
             SetTextBoxValue(1, txt, Plot.Legend.VLab(1).Title.Text)
-            SetTextBoxNc3(txt)
+            TextBoxNc3 = txt
             txt = GetTextBoxNc4()
             SetTextBoxValue(1, txt, Plot.Legend.SLab(1).Title.Text)
-            SetTextBoxNc4(txt)
-            txt = get_TextBox10()
+            TextBoxNc4 = txt
+            txt = TextBox10
             SetTextBoxValue(1, txt, Plot.Legend.GLab(1).TxT.Text)
-            set_TextBox10(txt)
+            TextBox10 = txt
 
             ' This is the same choice as labelOrderItems, with its own pair of strings. Any other
             ' setting leaves the combo to be filled from an empty string, while it is still given
@@ -1405,135 +1405,135 @@ Namespace ZENDEZO
             End Select
             cbo2 = GetComboC()
             SetComboText(cbo2, textLabelItems, Plot.Legend.TLab(1).TxT.Text)
-            SetComboC(cbo2)
+            ComboC = cbo2
 
             txt = GetTextBox01()
             SetTextBoxValue(1, txt, Plot.Legend.VLab(1).TxT.Text)
-            SetTextBox01(txt)
+            TextBox01 = txt
             txt = GetTextBox02()
             SetTextBoxValue(1, txt, Plot.Legend.SLab(1).TxT.Text)
-            SetTextBox02(txt)
+            TextBox02 = txt
 
-            chk = get_CheckBox2()
-            ' get_Button was already bound for clicks in the legend button list. Here it becomes
+            chk = CheckBox2
+            ' Button was already bound for clicks in the legend button list. Here it becomes
             ' the control paired with the custom-font check box.
-            ctl = get_Button()
+            ctl = Button
             BindCheckBox(chk, ctl, Plot.Legend.GLab(1).CustomFont)
-            set_Button(DirectCast(ctl, ButtonNC))
-            set_CheckBox2(DirectCast(chk, CheckBoxNC))
+            Button = DirectCast(ctl, ButtonNC)
+            CheckBox2 = DirectCast(chk, CheckBoxNC)
 
-            chk = get_CheckBox1()
+            chk = CheckBox1
             ' TextBox10 got its text from GLab(1).TxT.Text above and is now paired with the
             ' custom-label check box. The text is therefore in place before the pairing.
-            ctl = get_TextBox10()
+            ctl = TextBox10
             BindCheckBox(chk, ctl, Plot.Legend.GLab(1).CustomLabel)
-            set_TextBox10(DirectCast(ctl, TextBoxNC))
-            set_CheckBox1(DirectCast(chk, CheckBoxNC))
+            TextBox10 = DirectCast(ctl, TextBoxNC)
+            CheckBox1 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBox07()
-            ctl = GetPanelNc1()
+            chk = CheckBox07
+            ctl = PanelNC1
             BindCheckBox(chk, ctl, Plot.Legend.TLab(1).ShowByGroups)
-            SetPanelNc1(DirectCast(ctl, PanelNC))
-            SetCheckBox072(DirectCast(chk, CheckBoxNC))
+            PanelNC1 = DirectCast(ctl, PanelNC)
+            CheckBox07 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxB()
-            ctl = GetPanelJ()
+            chk = CheckBoxB
+            ctl = PanelJ
             BindCheckBox(chk, ctl, Plot.Legend.TLab(1).CustomFont)
-            SetPanelJ(DirectCast(ctl, PanelNC))
-            SetCheckBoxB(DirectCast(chk, CheckBoxNC))
+            PanelJ = DirectCast(ctl, PanelNC)
+            CheckBoxB = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxA()
-            ctl = GetPanelI()
+            chk = CheckBoxA
+            ctl = PanelI
             BindCheckBox(chk, ctl, Plot.Legend.TLab(1).CustomLayout)
-            SetPanelI(DirectCast(ctl, PanelNC))
-            SetCheckBoxA(DirectCast(chk, CheckBoxNC))
+            PanelI = DirectCast(ctl, PanelNC)
+            CheckBoxA = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxD()
-            ctl = GetPanelH()
+            chk = CheckBoxD
+            ctl = PanelH
             BindCheckBox(chk, ctl, Plot.Legend.TLab(1).CustomWidth)
-            SetPanelH(DirectCast(ctl, PanelNC))
-            SetCheckBoxD(DirectCast(chk, CheckBoxNC))
+            PanelH = DirectCast(ctl, PanelNC)
+            CheckBoxD = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBoxC()
-            ctl = GetPanelG()
+            chk = CheckBoxC
+            ctl = PanelG
             BindCheckBox(chk, ctl, Plot.Legend.TLab(1).CustomLength)
-            SetPanelG(DirectCast(ctl, PanelNC))
-            SetCheckBoxC(DirectCast(chk, CheckBoxNC))
+            PanelG = DirectCast(ctl, PanelNC)
+            CheckBoxC = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBox043()
-            ctl = GetPanel02()
+            chk = CheckBox043
+            ctl = Panel02
             BindCheckBox(chk, ctl, Plot.Legend.VLab(1).CustomFont)
-            SetPanel02(DirectCast(ctl, PanelNC))
-            SetCheckBox042(DirectCast(chk, CheckBoxNC))
+            Panel02 = DirectCast(ctl, PanelNC)
+            CheckBox043 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBox033()
-            ctl = GetPanelS()
+            chk = CheckBox033
+            ctl = PanelS
             BindCheckBox(chk, ctl, Plot.Legend.VLab(1).CustomLayout)
-            SetPanel013(DirectCast(ctl, PanelNC))
-            SetCheckBox03(DirectCast(chk, CheckBoxNC))
+            PanelS = DirectCast(ctl, PanelNC)
+            CheckBox033 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBox022()
-            ctl = GetPanelR()
+            chk = CheckBox022
+            ctl = PanelR
             BindCheckBox(chk, ctl, Plot.Legend.VLab(1).CustomWidth)
-            SetPanelR(DirectCast(ctl, PanelNC))
-            SetCheckBox023(DirectCast(chk, CheckBoxNC))
+            PanelR = DirectCast(ctl, PanelNC)
+            CheckBox022 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBox01()
-            ctl = GetPanelQ()
+            chk = CheckBox01
+            ctl = PanelQ
             BindCheckBox(chk, ctl, Plot.Legend.VLab(1).CustomLength)
-            SetPanelQ(DirectCast(ctl, PanelNC))
-            SetCheckBox012(DirectCast(chk, CheckBoxNC))
+            PanelQ = DirectCast(ctl, PanelNC)
+            CheckBox01 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBox06()
-            ctl = GetPanel08()
+            chk = CheckBox06
+            ctl = Panel08
             BindCheckBox(chk, ctl, Plot.Legend.SLab(1).CustomFont)
-            SetPanel08(DirectCast(ctl, PanelNC))
-            SetCheckBox06(DirectCast(chk, CheckBoxNC))
+            Panel08 = DirectCast(ctl, PanelNC)
+            CheckBox06 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBox052()
-            ctl = GetPanel07()
+            chk = CheckBox052
+            ctl = Panel07
             BindCheckBox(chk, ctl, Plot.Legend.SLab(1).CustomLayout)
-            SetPanel07(DirectCast(ctl, PanelNC))
-            SetCheckBox052(DirectCast(chk, CheckBoxNC))
+            Panel07 = DirectCast(ctl, PanelNC)
+            CheckBox052 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBox11()
-            ctl = GetPanel13()
+            chk = CheckBox11
+            ctl = Panel13
             BindCheckBox(chk, ctl, Plot.Legend.SLab(1).CustomSize)
-            SetPanel133(DirectCast(ctl, PanelNC))
-            SetCheckBox11(DirectCast(chk, CheckBoxNC))
+            Panel13 = DirectCast(ctl, PanelNC)
+            CheckBox11 = DirectCast(chk, CheckBoxNC)
 
             ' The inside margins are bound in the order 0, 1, 3, 2, and the outer margins below
             ' repeat that order.
-            spin = GetSpinBox042()
+            spin = SpinBox042
             BindSpinBoxValue(spin, Plot.Legend.MarginInside(0))
-            SetSpinBox042(spin)
-            spin = GetSpinBox023()
+            SpinBox042 = spin
+            spin = SpinBox023
             BindSpinBoxValue(spin, Plot.Legend.MarginInside(1))
-            SetSpinBox022(spin)
-            spin = GetSpinBox033()
+            SpinBox023 = spin
+            spin = SpinBox033
             BindSpinBoxValue(spin, Plot.Legend.MarginInside(3))
-            SetSpinBox032(spin)
-            spin = GetSpinBox013()
+            SpinBox033 = spin
+            spin = SpinBox013
             BindSpinBoxValue(spin, Plot.Legend.MarginInside(2))
-            SetSpinBox013(spin)
-            spin = GetSpinBox052()
+            SpinBox013 = spin
+            spin = SpinBox052
             BindSpinBoxValue(spin, Plot.Legend.MarginInsideBetweenColumns)
-            SetSpinBox052(spin)
-            spin = GetSpinBox062()
+            SpinBox052 = spin
+            spin = SpinBox062
             BindSpinBoxValue(spin, Plot.Legend.MarginInsideBetweenSymText)
-            SetSpinBox06(spin)
-            spin = GetSpinBox62()
+            SpinBox062 = spin
+            spin = SpinBox62
             BindSpinBoxValue(spin, Plot.Legend.Margin(0))
-            SetSpinBox6(spin)
-            spin = GetSpinBox5()
+            SpinBox62 = spin
+            spin = SpinBox5
             BindSpinBoxValue(spin, Plot.Legend.Margin(1))
-            SetSpinBox52(spin)
-            spin = GetSpinBox42()
+            SpinBox5 = spin
+            spin = SpinBox42
             BindSpinBoxValue(spin, Plot.Legend.Margin(3))
-            SetSpinBox4(spin)
-            spin = GetSpinBox72()
+            SpinBox42 = spin
+            spin = SpinBox72
             BindSpinBoxValue(spin, Plot.Legend.Margin(2))
-            SetSpinBox7(spin)
+            SpinBox72 = spin
 
             ' EmptyHandler and UpdateLegendSlabs run only after every legend control has its
             ' value.
@@ -1545,443 +1545,443 @@ Namespace ZENDEZO
             ' The spin never shows fewer than 2. A stored NumCalcs of 0 or 1 is displayed as 2,
             ' while a stored 5 stays 5. Plot.RegLine.NumCalcs itself is not changed by this line.
             BindSpinBoxValue(spin, Math.Max(Plot.RegLine.NumCalcs, 2))
-            SetSpinBox012(spin)
+            SpinBox01 = spin
             ' The four alpha spins get their values here. They are passed again as paired controls
             ' in the CLInd, ConBand, CLMean and ProbEllipse blocks below, so the values are set
             ' before the pairing.
-            spin = GetCLIndAlphaSpin()
+            spin = CLIndAlphaSpin
             BindSpinBoxValue(spin, Plot.CLInd.Alpha)
-            SetCLIndAlphaSpin(spin)
-            spin = GetConBandAlphaSpin()
+            CLIndAlphaSpin = spin
+            spin = ConBandAlphaSpin
             BindSpinBoxValue(spin, Plot.ConBand.Alpha)
-            SetConBandAlphaSpin(spin)
-            spin = GetCLMeanAlphaSpin()
+            ConBandAlphaSpin = spin
+            spin = CLMeanAlphaSpin
             BindSpinBoxValue(spin, Plot.CLMean.Alpha)
-            SetCLMeanAlphaSpin(spin)
-            spin = GetProbEllipseAlphaSpin()
+            CLMeanAlphaSpin = spin
+            spin = ProbEllipseAlphaSpin
             BindSpinBoxValue(spin, Plot.ProbEllipse.Alpha)
-            SetProbEllipseAlphaSpin(spin)
+            ProbEllipseAlphaSpin = spin
 
-            chk = GetCheckBox032()
-            ctl = GetButton08()
+            chk = CheckBox032
+            ctl = Button08
             BindCheckBox(chk, ctl, Plot.RobRegM.Active)
-            SetButton08(DirectCast(ctl, ButtonNC))
-            SetCheckBox032(DirectCast(chk, CheckBoxNC))
+            Button08 = DirectCast(ctl, ButtonNC)
+            CheckBox032 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBox042()
-            ctl = GetButton07()
+            chk = CheckBox042
+            ctl = Button07
             BindCheckBox(chk, ctl, Plot.RobRegQ.Active)
-            SetButton07(DirectCast(ctl, ButtonNC))
-            SetCheckBox04(DirectCast(chk, CheckBoxNC))
+            Button07 = DirectCast(ctl, ButtonNC)
+            CheckBox042 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBox023()
-            ctl = GetButton06()
+            chk = CheckBox023
+            ctl = Button06
             BindCheckBox(chk, ctl, Plot.LinRegXY.Active)
-            SetButton06(DirectCast(ctl, ButtonNC))
-            SetCheckBox02(DirectCast(chk, CheckBoxNC))
+            Button06 = DirectCast(ctl, ButtonNC)
+            CheckBox023 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCheckBox012()
-            ctl = GetButton05()
+            chk = CheckBox012
+            ctl = Button05
             BindCheckBox(chk, ctl, Plot.OrthReg.Active)
-            SetButton05(DirectCast(ctl, ButtonNC))
-            SetCheckBox013(DirectCast(chk, CheckBoxNC))
+            Button05 = DirectCast(ctl, ButtonNC)
+            CheckBox012 = DirectCast(chk, CheckBoxNC)
 
-            chk = GetRegLineCheckBox()
-            ctl = GetButton52()
+            chk = RegLineCheckBox
+            ctl = Button52
             BindCheckBox(chk, ctl, Plot.RegLine.Active)
-            SetButton52(DirectCast(ctl, ButtonNC))
-            SetRegLineCheckBox(DirectCast(chk, CheckBoxNC))
+            Button52 = DirectCast(ctl, ButtonNC)
+            RegLineCheckBox = DirectCast(chk, CheckBoxNC)
 
-            chk = GetRegFillCheckBox()
-            ctl = GetButton62()
+            chk = RegFillCheckBox
+            ctl = Button62
             BindCheckBox(chk, ctl, Plot.RegFill.Active)
-            SetButton6(DirectCast(ctl, ButtonNC))
-            SetRegFillCheckBox(DirectCast(chk, CheckBoxNC))
+            Button62 = DirectCast(ctl, ButtonNC)
+            RegFillCheckBox = DirectCast(chk, CheckBoxNC)
 
             ' optionA and optionB are overwritten by each decode call. Each pair of check boxes
             ' must therefore be bound directly after its own decode; moving a bind below the next
             ' decode would show the next option's values. The last argument differs per option (4,
             ' 3, 1) and has to stay paired with its option.
             ScatterPlot3DModule.DecodeRegressionOption(Plot.RegLine.Option1, optionA, optionB, 4)
-            chk = GetRegOption1CheckBoxA()
+            chk = RegOption1CheckBoxA
             BindCheckBox(chk, optionA)
-            SetRegOption1CheckBoxA(DirectCast(chk, CheckBoxNC))
-            chk = GetRegOption1CheckBoxB()
+            RegOption1CheckBoxA = DirectCast(chk, CheckBoxNC)
+            chk = RegOption1CheckBoxB
             BindCheckBox(chk, optionB)
-            SetRegOption1CheckBoxB(DirectCast(chk, CheckBoxNC))
+            RegOption1CheckBoxB = DirectCast(chk, CheckBoxNC)
 
             ScatterPlot3DModule.DecodeRegressionOption(Plot.RegLine.Option2, optionA, optionB, 3)
-            chk = GetRegOption2CheckBoxA()
+            chk = RegOption2CheckBoxA
             BindCheckBox(chk, optionA)
-            SetRegOption2CheckBoxA(DirectCast(chk, CheckBoxNC))
-            chk = GetRegOption2CheckBoxB()
+            RegOption2CheckBoxA = DirectCast(chk, CheckBoxNC)
+            chk = RegOption2CheckBoxB
             BindCheckBox(chk, optionB)
-            SetRegOption2CheckBoxB(DirectCast(chk, CheckBoxNC))
+            RegOption2CheckBoxB = DirectCast(chk, CheckBoxNC)
 
             ScatterPlot3DModule.DecodeRegressionOption(Plot.RegLine.Option3, optionA, optionB, 1)
-            chk = GetRegOption3CheckBoxA()
+            chk = RegOption3CheckBoxA
             BindCheckBox(chk, optionA)
-            SetRegOption3CheckBoxA(DirectCast(chk, CheckBoxNC))
-            chk = GetRegOption3CheckBoxB()
+            RegOption3CheckBoxA = DirectCast(chk, CheckBoxNC)
+            chk = RegOption3CheckBoxB
             BindCheckBox(chk, optionB)
-            SetRegOption3CheckBoxB(DirectCast(chk, CheckBoxNC))
+            RegOption3CheckBoxB = DirectCast(chk, CheckBoxNC)
 
-            chk = GetResidLineCheckBox()
-            ctl = GetResidLineButton()
+            chk = ResidLineCheckBox
+            ctl = ResidLineButton
             BindCheckBox(chk, ctl, Plot.ResidLine.Active)
-            SetResidLineButton(DirectCast(ctl, ButtonNC))
-            SetResidLineCheckBox(DirectCast(chk, CheckBoxNC))
+            ResidLineButton = DirectCast(ctl, ButtonNC)
+            ResidLineCheckBox = DirectCast(chk, CheckBoxNC)
 
-            chk = GetCLIndCheckBox()
-            chk2 = GetCLIndFillCheckBox()
-            ctl = GetCLIndLineButton()
-            ctl2 = GetCLIndFillButton()
-            ctl3 = GetCLIndAlphaSpin()
+            chk = CLIndCheckBox
+            chk2 = CLIndFillCheckBox
+            ctl = CLIndLineButton
+            ctl2 = CLIndFillButton
+            ctl3 = CLIndAlphaSpin
             ' This overload takes the line check box, fill check box, line button, fill button and
             ' alpha spin, in that order, then the line flag and fill flag. The alpha spin already
             ' got its value above and is passed here only as a paired control.
             BindCheckBox(chk, chk2, ctl, ctl2, ctl3, Plot.CLInd.Active, Plot.CLIndFill.Active)
-            SetCLIndAlphaSpin(DirectCast(ctl3, SpinBoxNC))
-            SetCLIndFillButton(DirectCast(ctl2, ButtonNC))
-            SetCLIndLineButton(DirectCast(ctl, ButtonNC))
-            SetCLIndFillCheckBox(DirectCast(chk2, CheckBoxNC))
-            SetCLIndCheckBox(DirectCast(chk, CheckBoxNC))
+            CLIndAlphaSpin = DirectCast(ctl3, SpinBoxNC)
+            CLIndFillButton = DirectCast(ctl2, ButtonNC)
+            CLIndLineButton = DirectCast(ctl, ButtonNC)
+            CLIndFillCheckBox = DirectCast(chk2, CheckBoxNC)
+            CLIndCheckBox = DirectCast(chk, CheckBoxNC)
 
             ' From here on, chk2 holds the line check box and chk the fill one, the reverse of the
             ' CLInd block above; ctl3 and ctl swap in the same way. BindCheckBox only sees
             ' argument positions, so check each call by position rather than by variable name.
-            chk2 = GetConBandCheckBox()
-            chk = GetConBandFillCheckBox()
-            ctl3 = GetConBandLineButton()
-            ctl2 = GetConBandFillButton()
-            ctl = GetConBandAlphaSpin()
+            chk2 = ConBandCheckBox
+            chk = ConBandFillCheckBox
+            ctl3 = ConBandLineButton
+            ctl2 = ConBandFillButton
+            ctl = ConBandAlphaSpin
             BindCheckBox(chk2, chk, ctl3, ctl2, ctl, Plot.ConBand.Active, Plot.ConBandFill.Active)
-            SetConBandAlphaSpin(DirectCast(ctl, SpinBoxNC))
-            SetConBandFillButton(DirectCast(ctl2, ButtonNC))
-            SetConBandLineButton(DirectCast(ctl3, ButtonNC))
-            SetConBandFillCheckBox(DirectCast(chk, CheckBoxNC))
-            SetConBandCheckBox(DirectCast(chk2, CheckBoxNC))
+            ConBandAlphaSpin = DirectCast(ctl, SpinBoxNC)
+            ConBandFillButton = DirectCast(ctl2, ButtonNC)
+            ConBandLineButton = DirectCast(ctl3, ButtonNC)
+            ConBandFillCheckBox = DirectCast(chk, CheckBoxNC)
+            ConBandCheckBox = DirectCast(chk2, CheckBoxNC)
 
-            chk2 = GetCLMeanCheckBox()
-            chk = GetCLMeanFillCheckBox()
-            ctl3 = GetCLMeanLineButton()
-            ctl2 = GetCLMeanFillButton()
-            ctl = GetCLMeanAlphaSpin()
+            chk2 = CLMeanCheckBox
+            chk = CLMeanFillCheckBox
+            ctl3 = CLMeanLineButton
+            ctl2 = CLMeanFillButton
+            ctl = CLMeanAlphaSpin
             BindCheckBox(chk2, chk, ctl3, ctl2, ctl, Plot.CLMean.Active, Plot.CLMeanFill.Active)
-            SetCLMeanAlphaSpin(DirectCast(ctl, SpinBoxNC))
-            SetCLMeanFillButton(DirectCast(ctl2, ButtonNC))
-            SetCLMeanLineButton(DirectCast(ctl3, ButtonNC))
-            SetCLMeanFillCheckBox(DirectCast(chk, CheckBoxNC))
-            SetCLMeanCheckBox(DirectCast(chk2, CheckBoxNC))
+            CLMeanAlphaSpin = DirectCast(ctl, SpinBoxNC)
+            CLMeanFillButton = DirectCast(ctl2, ButtonNC)
+            CLMeanLineButton = DirectCast(ctl3, ButtonNC)
+            CLMeanFillCheckBox = DirectCast(chk, CheckBoxNC)
+            CLMeanCheckBox = DirectCast(chk2, CheckBoxNC)
 
-            chk2 = GetProbEllipseCheckBox()
-            chk = GetProbEllipseFillCheckBox()
-            ctl3 = GetProbEllipseLineButton()
-            ctl2 = GetProbEllipseFillButton()
-            ctl = GetProbEllipseAlphaSpin()
+            chk2 = ProbEllipseCheckBox
+            chk = ProbEllipseFillCheckBox
+            ctl3 = ProbEllipseLineButton
+            ctl2 = ProbEllipseFillButton
+            ctl = ProbEllipseAlphaSpin
             BindCheckBox(chk2, chk, ctl3, ctl2, ctl, Plot.ProbEllipse.Active, Plot.ProbEllipseFill.Active)
-            SetProbEllipseAlphaSpin(DirectCast(ctl, SpinBoxNC))
-            SetProbEllipseFillButton(DirectCast(ctl2, ButtonNC))
-            SetProbEllipseLineButton(DirectCast(ctl3, ButtonNC))
-            SetProbEllipseFillCheckBox(DirectCast(chk, CheckBoxNC))
-            SetProbEllipseCheckBox(DirectCast(chk2, CheckBoxNC))
+            ProbEllipseAlphaSpin = DirectCast(ctl, SpinBoxNC)
+            ProbEllipseFillButton = DirectCast(ctl2, ButtonNC)
+            ProbEllipseLineButton = DirectCast(ctl3, ButtonNC)
+            ProbEllipseFillCheckBox = DirectCast(chk, CheckBoxNC)
+            ProbEllipseCheckBox = DirectCast(chk2, CheckBoxNC)
 
-            chk2 = GetNcCheckBoxFifth()
-            chk = GetCheckBox092()
-            ctl3 = GetButtonNc15()
-            ctl2 = GetPanel12()
-            ctl = GetPanel06()
+            chk2 = NcCheckBoxFifth
+            chk = CheckBox092
+            ctl3 = ButtonNc15
+            ctl2 = Panel12
+            ctl = Panel06
             ' This uses the same seven-argument form as the confidence blocks above. In these
             ' smoothing and connection blocks, a button fills the line-button slot and panels fill
             ' the last two paired-control slots.
             BindCheckBox(chk2, chk, ctl3, ctl2, ctl, Plot.Poly.Active, Plot.PolyFill.Active)
-            SetPanel063(DirectCast(ctl, PanelNC))
-            SetPanel122(DirectCast(ctl2, PanelNC))
-            SetButtonNc152(DirectCast(ctl3, ButtonNC))
-            SetCheckBox09(DirectCast(chk, CheckBoxNC))
-            SetNcCheckBoxFifth(DirectCast(chk2, CheckBoxNC))
+            Panel06 = DirectCast(ctl, PanelNC)
+            Panel12 = DirectCast(ctl2, PanelNC)
+            ButtonNc15 = DirectCast(ctl3, ButtonNC)
+            CheckBox092 = DirectCast(chk, CheckBoxNC)
+            NcCheckBoxFifth = DirectCast(chk2, CheckBoxNC)
 
-            chk2 = GetNcCheckBoxFourth()
-            chk = GetCheckBox08()
-            ctl3 = GetButtonNc14()
-            ctl2 = GetPanel11()
-            ctl = GetPanel05()
+            chk2 = NcCheckBoxFourth
+            chk = CheckBox08
+            ctl3 = ButtonNc14
+            ctl2 = Panel11
+            ctl = Panel05
             BindCheckBox(chk2, chk, ctl3, ctl2, ctl, Plot.Loess.Active, Plot.LoessFill.Active)
-            SetPanel05(DirectCast(ctl, PanelNC))
-            SetPanel11(DirectCast(ctl2, PanelNC))
-            SetButtonNc14(DirectCast(ctl3, ButtonNC))
-            SetCheckBox082(DirectCast(chk, CheckBoxNC))
-            SetNcCheckBoxFourth(DirectCast(chk2, CheckBoxNC))
+            Panel05 = DirectCast(ctl, PanelNC)
+            Panel11 = DirectCast(ctl2, PanelNC)
+            ButtonNc14 = DirectCast(ctl3, ButtonNC)
+            CheckBox08 = DirectCast(chk, CheckBoxNC)
+            NcCheckBoxFourth = DirectCast(chk2, CheckBoxNC)
 
-            chk2 = GetNcCheckBoxThird()
-            chk = GetCheckBox062()
-            ctl3 = GetButtonNc132()
-            ctl2 = GetPanel09()
-            ctl = GetPanel082()
+            chk2 = NcCheckBoxThird
+            chk = CheckBox062
+            ctl3 = ButtonNc132
+            ctl2 = Panel09
+            ctl = Panel082
             BindCheckBox(chk2, chk, ctl3, ctl2, ctl, Plot.MedSmooth.Active, Plot.MedSmoothFill.Active)
-            SetPanel082(DirectCast(ctl, PanelNC))
-            SetPanel092(DirectCast(ctl2, PanelNC))
-            SetButtonNc132(DirectCast(ctl3, ButtonNC))
-            SetCheckBox062(DirectCast(chk, CheckBoxNC))
-            SetNcCheckBoxThird(DirectCast(chk2, CheckBoxNC))
+            Panel082 = DirectCast(ctl, PanelNC)
+            Panel09 = DirectCast(ctl2, PanelNC)
+            ButtonNc132 = DirectCast(ctl3, ButtonNC)
+            CheckBox062 = DirectCast(chk, CheckBoxNC)
+            NcCheckBoxThird = DirectCast(chk2, CheckBoxNC)
 
-            chk2 = GetNcCheckBoxAlt()
-            chk = GetCheckBox072()
-            ctl3 = GetButtonNc122()
-            ctl2 = GetPanel102()
-            ctl = GetPanel072()
+            chk2 = NcCheckBoxAlt
+            chk = CheckBox072
+            ctl3 = ButtonNc122
+            ctl2 = Panel102
+            ctl = Panel072
             BindCheckBox(chk2, chk, ctl3, ctl2, ctl, Plot.Spline.Active, Plot.SplineFill.Active)
-            SetPanel072(DirectCast(ctl, PanelNC))
-            SetPanel102(DirectCast(ctl2, PanelNC))
-            SetButtonNc12(DirectCast(ctl3, ButtonNC))
-            SetCheckBox07(DirectCast(chk, CheckBoxNC))
-            SetNcCheckBoxAlt(DirectCast(chk2, CheckBoxNC))
+            Panel072 = DirectCast(ctl, PanelNC)
+            Panel102 = DirectCast(ctl2, PanelNC)
+            ButtonNc122 = DirectCast(ctl3, ButtonNC)
+            CheckBox072 = DirectCast(chk, CheckBoxNC)
+            NcCheckBoxAlt = DirectCast(chk2, CheckBoxNC)
 
-            chk2 = GetNcCheckBox()
-            chk = GetCheckBox13()
-            ctl3 = GetButtonNc112()
-            ctl2 = GetPanel132()
-            ctl = GetPanel1()
+            chk2 = NcCheckBox
+            chk = CheckBox13
+            ctl3 = ButtonNc112
+            ctl2 = Panel132
+            ctl = Panel1
             BindCheckBox(chk2, chk, ctl3, ctl2, ctl, Plot.ConnLine.Active, Plot.ConnFill.Active)
-            SetPanel12(DirectCast(ctl, PanelNC))
-            SetPanel132(DirectCast(ctl2, PanelNC))
-            SetButtonNc112(DirectCast(ctl3, ButtonNC))
-            SetCheckBox14(DirectCast(chk, CheckBoxNC))
-            SetNcCheckBox(DirectCast(chk2, CheckBoxNC))
+            Panel1 = DirectCast(ctl, PanelNC)
+            Panel132 = DirectCast(ctl2, PanelNC)
+            ButtonNc112 = DirectCast(ctl3, ButtonNC)
+            CheckBox13 = DirectCast(chk, CheckBoxNC)
+            NcCheckBox = DirectCast(chk2, CheckBoxNC)
 
             'Mean planes
-            chk2 = GetCheckBox21()
+            chk2 = CheckBox21
             ' Each mean-plane line and fill flag pairs one check box with one button. The buttons
             ' are bound for clicks in the list below.
-            ctl3 = GetButtonNc09()
+            ctl3 = ButtonNc09
             BindCheckBox(chk2, ctl3, Plot.MeanPlaneXLine.Active)
-            SetButtonNc09(DirectCast(ctl3, ButtonNC))
-            SetCheckBox21(DirectCast(chk2, CheckBoxNC))
+            ButtonNc09 = DirectCast(ctl3, ButtonNC)
+            CheckBox21 = DirectCast(chk2, CheckBoxNC)
 
-            chk2 = GetCheckBox222()
-            ctl3 = GetButtonNc102()
+            chk2 = CheckBox222
+            ctl3 = ButtonNc102
             BindCheckBox(chk2, ctl3, Plot.MeanPlaneYLine.Active)
-            SetButtonNc102(DirectCast(ctl3, ButtonNC))
-            SetCheckBox222(DirectCast(chk2, CheckBoxNC))
+            ButtonNc102 = DirectCast(ctl3, ButtonNC)
+            CheckBox222 = DirectCast(chk2, CheckBoxNC)
 
-            chk2 = GetCheckBox82()
-            ctl3 = GetButton43()
+            chk2 = CheckBox82
+            ctl3 = Button43
             BindCheckBox(chk2, ctl3, Plot.MeanPlaneZLine.Active)
-            SetButton43(DirectCast(ctl3, ButtonNC))
-            SetCheckBox82(DirectCast(chk2, CheckBoxNC))
+            Button43 = DirectCast(ctl3, ButtonNC)
+            CheckBox82 = DirectCast(chk2, CheckBoxNC)
 
-            chk2 = GetCheckBoxSlot17()
-            ctl3 = GetButtonSlot15()
+            chk2 = CheckBoxSlot17
+            ctl3 = ButtonSlot15
             BindCheckBox(chk2, ctl3, Plot.MeanPlaneXFill.Active)
-            SetButtonSlot15(DirectCast(ctl3, ButtonNC))
-            SetCheckBoxSlot17(DirectCast(chk2, CheckBoxNC))
+            ButtonSlot15 = DirectCast(ctl3, ButtonNC)
+            CheckBoxSlot17 = DirectCast(chk2, CheckBoxNC)
 
-            chk2 = GetCheckBoxSlot16()
-            ctl3 = GetButtonSlot14()
+            chk2 = CheckBoxSlot16
+            ctl3 = ButtonSlot14
             BindCheckBox(chk2, ctl3, Plot.MeanPlaneYFill.Active)
-            SetButtonSlot14(DirectCast(ctl3, ButtonNC))
-            SetCheckBoxSlot16(DirectCast(chk2, CheckBoxNC))
+            ButtonSlot14 = DirectCast(ctl3, ButtonNC)
+            CheckBoxSlot16 = DirectCast(chk2, CheckBoxNC)
 
-            chk2 = GetCheckBoxSlot18()
+            chk2 = CheckBoxSlot18
             ' FillSymbolGroupList(0) runs after the group image has been set on the split button.
-            ctl3 = GetButtonSlot13()
+            ctl3 = ButtonSlot13
             BindCheckBox(chk2, ctl3, Plot.MeanPlaneZFill.Active)
-            SetButtonSlot13(DirectCast(ctl3, ButtonNC))
-            SetCheckBoxSlot18(DirectCast(chk2, CheckBoxNC))
+            ButtonSlot13 = DirectCast(ctl3, ButtonNC)
+            CheckBoxSlot18 = DirectCast(chk2, CheckBoxNC)
 
             ' Poly.Option1 is shown as stored, with no offset, unlike the spline option.
-            spin = GetSpinBox022()
+            spin = SpinBox022
             BindSpinBoxValue(spin, Plot.Poly.Option1)
-            SetSpinBox02(spin)
+            SpinBox022 = spin
 
-            btn = GetButton52()
+            btn = Button52
             BindButtonClick(btn)
-            SetButton52(DirectCast(btn, ButtonNC))
-            btn = GetButton06()
+            Button52 = DirectCast(btn, ButtonNC)
+            btn = Button06
             BindButtonClick(btn)
-            SetButton06(DirectCast(btn, ButtonNC))
-            btn = GetButton08()
+            Button06 = DirectCast(btn, ButtonNC)
+            btn = Button08
             BindButtonClick(btn)
-            SetButton08(DirectCast(btn, ButtonNC))
-            btn = GetButton07()
+            Button08 = DirectCast(btn, ButtonNC)
+            btn = Button07
             BindButtonClick(btn)
-            SetButton07(DirectCast(btn, ButtonNC))
-            btn = GetButton05()
+            Button07 = DirectCast(btn, ButtonNC)
+            btn = Button05
             BindButtonClick(btn)
-            SetButton05(DirectCast(btn, ButtonNC))
-            btn = GetConBandLineButton()
+            Button05 = DirectCast(btn, ButtonNC)
+            btn = ConBandLineButton
             BindButtonClick(btn)
-            SetConBandLineButton(DirectCast(btn, ButtonNC))
-            btn = GetProbEllipseLineButton()
+            ConBandLineButton = DirectCast(btn, ButtonNC)
+            btn = ProbEllipseLineButton
             BindButtonClick(btn)
-            SetProbEllipseLineButton(DirectCast(btn, ButtonNC))
-            btn = GetResidLineButton()
+            ProbEllipseLineButton = DirectCast(btn, ButtonNC)
+            btn = ResidLineButton
             BindButtonClick(btn)
-            SetResidLineButton(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc15()
+            ResidLineButton = DirectCast(btn, ButtonNC)
+            btn = ButtonNc15
             BindButtonClick(btn)
-            SetButtonNc152(DirectCast(btn, ButtonNC))
-            btn = GetCLIndLineButton()
+            ButtonNc15 = DirectCast(btn, ButtonNC)
+            btn = CLIndLineButton
             BindButtonClick(btn)
-            SetCLIndLineButton(DirectCast(btn, ButtonNC))
-            btn = GetCLMeanLineButton()
+            CLIndLineButton = DirectCast(btn, ButtonNC)
+            btn = CLMeanLineButton
             BindButtonClick(btn)
-            SetCLMeanLineButton(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc14()
+            CLMeanLineButton = DirectCast(btn, ButtonNC)
+            btn = ButtonNc14
             BindButtonClick(btn)
-            SetButtonNc14(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc132()
+            ButtonNc14 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc132
             BindButtonClick(btn)
-            SetButtonNc132(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc122()
+            ButtonNc132 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc122
             BindButtonClick(btn)
-            SetButtonNc12(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc112()
+            ButtonNc122 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc112
             BindButtonClick(btn)
-            SetButtonNc112(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc09()
+            ButtonNc112 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc09
             BindButtonClick(btn)
-            SetButtonNc09(DirectCast(btn, ButtonNC))
-            btn = GetButtonNc102()
+            ButtonNc09 = DirectCast(btn, ButtonNC)
+            btn = ButtonNc102
             BindButtonClick(btn)
-            SetButtonNc102(DirectCast(btn, ButtonNC))
-            btn = GetButton43()
+            ButtonNc102 = DirectCast(btn, ButtonNC)
+            btn = Button43
             BindButtonClick(btn)
-            SetButton43(DirectCast(btn, ButtonNC))
-            btn = GetButtonSlot15()
+            Button43 = DirectCast(btn, ButtonNC)
+            btn = ButtonSlot15
             BindButtonClick(btn)
-            SetButtonSlot15(DirectCast(btn, ButtonNC))
-            btn = GetButtonSlot14()
+            ButtonSlot15 = DirectCast(btn, ButtonNC)
+            btn = ButtonSlot14
             BindButtonClick(btn)
-            SetButtonSlot14(DirectCast(btn, ButtonNC))
-            btn = GetButtonSlot13()
+            ButtonSlot14 = DirectCast(btn, ButtonNC)
+            btn = ButtonSlot13
             BindButtonClick(btn)
-            SetButtonSlot13(DirectCast(btn, ButtonNC))
-            btn = GetCLIndFillButton()
+            ButtonSlot13 = DirectCast(btn, ButtonNC)
+            btn = CLIndFillButton
             BindButtonClick(btn)
-            SetCLIndFillButton(DirectCast(btn, ButtonNC))
-            btn = GetCLMeanFillButton()
+            CLIndFillButton = DirectCast(btn, ButtonNC)
+            btn = CLMeanFillButton
             BindButtonClick(btn)
-            SetCLMeanFillButton(DirectCast(btn, ButtonNC))
-            btn = GetConBandFillButton()
+            CLMeanFillButton = DirectCast(btn, ButtonNC)
+            btn = ConBandFillButton
             BindButtonClick(btn)
-            SetConBandFillButton(DirectCast(btn, ButtonNC))
-            btn = GetProbEllipseFillButton()
+            ConBandFillButton = DirectCast(btn, ButtonNC)
+            btn = ProbEllipseFillButton
             BindButtonClick(btn)
-            SetProbEllipseFillButton(DirectCast(btn, ButtonNC))
-            btn = GetButton62()
+            ProbEllipseFillButton = DirectCast(btn, ButtonNC)
+            btn = Button62
             BindButtonClick(btn)
-            SetButton6(DirectCast(btn, ButtonNC))
-            btn = GetButton12()
+            Button62 = DirectCast(btn, ButtonNC)
+            btn = Button12
             BindButtonClick(btn)
-            SetButton122(DirectCast(btn, ButtonNC))
-            btn = GetButton11()
+            Button12 = DirectCast(btn, ButtonNC)
+            btn = Button11
             BindButtonClick(btn)
-            SetButton11(DirectCast(btn, ButtonNC))
-            btn = GetButton10()
+            Button11 = DirectCast(btn, ButtonNC)
+            btn = Button10
             BindButtonClick(btn)
-            SetButton10(DirectCast(btn, ButtonNC))
-            btn = GetButton09()
+            Button10 = DirectCast(btn, ButtonNC)
+            btn = Button09
             BindButtonClick(btn)
-            SetButton09(DirectCast(btn, ButtonNC))
-            btn = GetButton13()
+            Button09 = DirectCast(btn, ButtonNC)
+            btn = Button13
             BindButtonClick(btn)
-            SetButton13(DirectCast(btn, ButtonNC))
+            Button13 = DirectCast(btn, ButtonNC)
 
             'rotation
-            txt = get_TextBox4()
+            txt = TextBox4
             ' The four rotation text boxes are cleared rather than read from Plot, so each load
             ' starts them empty.
             SetTextBoxValue(0, txt, "")
-            set_TextBox4(txt)
-            txt = get_TextBox2()
+            TextBox4 = txt
+            txt = TextBox2
             SetTextBoxValue(0, txt, "")
-            set_TextBox2(txt)
-            txt = get_TextBox3()
+            TextBox2 = txt
+            txt = TextBox3
             SetTextBoxValue(0, txt, "")
-            set_TextBox3(txt)
-            txt = get_TextBox1()
+            TextBox3 = txt
+            txt = TextBox1
             SetTextBoxValue(0, txt, "")
-            set_TextBox1(txt)
+            TextBox1 = txt
 
             FillLineList(0)
             ' Only Line(1) is shown on this split button, after FillLineList(0) fills the line
             ' list.
-            splitBtn = get_SplitButton1()
+            splitBtn = SplitButton1
             BindLineGroupButton(splitBtn, Plot.Line(1).Line)
-            set_SplitButton1(splitBtn)
+            SplitButton1 = splitBtn
 
             'major gridlines
-            chk2 = GetCheckBox10()
+            chk2 = CheckBox10
             ' Gridlines are set for axes 2, 0 and 4 only. Each check box's split button is bound
             ' again below for its line style.
             ctl3 = GetSplitButton06()
             BindCheckBox(chk2, ctl3, Plot.Axis(2).GridMajor.Active)
-            SetSplitButton06(DirectCast(ctl3, SplitButton))
-            SetCheckBox10(DirectCast(chk2, CheckBoxNC))
+            SplitButton06 = DirectCast(ctl3, SplitButton)
+            CheckBox10 = DirectCast(chk2, CheckBoxNC)
 
-            chk2 = GetCheckBox112()
+            chk2 = CheckBox112
             ctl3 = GetSplitButton05()
             BindCheckBox(chk2, ctl3, Plot.Axis(2).GridMinor.Active)
-            SetSplitButton05(DirectCast(ctl3, SplitButton))
-            SetCheckBox112(DirectCast(chk2, CheckBoxNC))
+            SplitButton05 = DirectCast(ctl3, SplitButton)
+            CheckBox112 = DirectCast(chk2, CheckBoxNC)
 
-            chk2 = GetCheckBox122()
+            chk2 = CheckBox122
             ctl3 = GetSplitButton04()
             BindCheckBox(chk2, ctl3, Plot.Axis(0).GridMajor.Active)
-            SetSplitButton04(DirectCast(ctl3, SplitButton))
-            SetCheckBox12(DirectCast(chk2, CheckBoxNC))
+            SplitButton04 = DirectCast(ctl3, SplitButton)
+            CheckBox122 = DirectCast(chk2, CheckBoxNC)
 
-            chk2 = GetCheckBox132()
+            chk2 = CheckBox132
             ctl3 = GetSplitButton03()
             BindCheckBox(chk2, ctl3, Plot.Axis(0).GridMinor.Active)
-            SetSplitButton032(DirectCast(ctl3, SplitButton))
-            SetCheckBox13(DirectCast(chk2, CheckBoxNC))
+            SplitButton03 = DirectCast(ctl3, SplitButton)
+            CheckBox132 = DirectCast(chk2, CheckBoxNC)
 
-            chk2 = GetCheckBoxNc30()
+            chk2 = CheckBoxNc30
             ctl3 = GetSplitButton24()
             BindCheckBox(chk2, ctl3, Plot.Axis(4).GridMajor.Active)
-            SetSplitButton25(DirectCast(ctl3, SplitButton))
-            SetCheckBoxNc31(DirectCast(chk2, CheckBoxNC))
+            SplitButton24 = DirectCast(ctl3, SplitButton)
+            CheckBoxNc30 = DirectCast(chk2, CheckBoxNC)
 
-            chk2 = GetCheckBoxNc28()
+            chk2 = CheckBoxNc28
             ctl3 = GetSplitButton22()
             BindCheckBox(chk2, ctl3, Plot.Axis(4).GridMinor.Active)
-            SetSplitButton23(DirectCast(ctl3, SplitButton))
-            SetCheckBoxNc29(DirectCast(chk2, CheckBoxNC))
+            SplitButton22 = DirectCast(ctl3, SplitButton)
+            CheckBoxNc28 = DirectCast(chk2, CheckBoxNC)
 
             splitBtn = GetSplitButton04()
             BindLineGroupButton(splitBtn, Plot.Axis(0).GridMajor.Line)
-            SetSplitButton04(splitBtn)
+            SplitButton04 = splitBtn
             splitBtn = GetSplitButton03()
             BindLineGroupButton(splitBtn, Plot.Axis(0).GridMinor.Line)
-            SetSplitButton032(splitBtn)
+            SplitButton03 = splitBtn
             splitBtn = GetSplitButton06()
             BindLineGroupButton(splitBtn, Plot.Axis(2).GridMajor.Line)
-            SetSplitButton06(splitBtn)
+            SplitButton06 = splitBtn
             splitBtn = GetSplitButton05()
             BindLineGroupButton(splitBtn, Plot.Axis(2).GridMinor.Line)
-            SetSplitButton05(splitBtn)
+            SplitButton05 = splitBtn
             splitBtn = GetSplitButton24()
             BindLineGroupButton(splitBtn, Plot.Axis(4).GridMajor.Line)
-            SetSplitButton25(splitBtn)
+            SplitButton24 = splitBtn
             splitBtn = GetSplitButton22()
             BindLineGroupButton(splitBtn, Plot.Axis(4).GridMinor.Line)
-            SetSplitButton23(splitBtn)
+            SplitButton22 = splitBtn
 
             ' Only a PlotWidth of exactly 1 counts as collapsed. TogglePanelCollapse receives the
             ' reset button, curved panel, side panel and main split container, and all four are
             ' then written back through their setters.
             Dim isCollapsed As Boolean = GlobalSettings.PlotWidth = 1
             btn = GetResetButton()
-            Dim curvedPanel As Panel = GetCurvedPanel()
-            Dim sidePanel As Panel = GetSidePanel()
+            Dim curvedPanel As Panel = CurvedPanel
+            Dim sidePanel As Panel = SidePanel
             Dim mainSplit As SplitContainer = GetMainSplitContainer()
             ChartHelpers.TogglePanelCollapse(isCollapsed, btn, curvedPanel, sidePanel, mainSplit)
-            SetMainSplitContainer(mainSplit)
-            SetSidePanel2(DirectCast(sidePanel, PanelNC))
-            SetCurvedPanel(DirectCast(curvedPanel, PanelCurvedNC))
-            SetResetButton(DirectCast(btn, ButtonNC))
+            MainSplitContainer = mainSplit
+            SidePanel = DirectCast(sidePanel, PanelNC)
+            CurvedPanel = DirectCast(curvedPanel, PanelCurvedNC)
+            ResetButton = DirectCast(btn, ButtonNC)
 
             ' The button image is chosen from PlotWidth on its own, separately from isCollapsed.
             ' PlotWidth 0 shows the expand image; any other value shows the collapse image.
@@ -1993,201 +1993,201 @@ Namespace ZENDEZO
             End Select
 
             'Walls
-            chk2 = GetCheckBoxNC48()
+            chk2 = CheckBoxNC48
             ' Walls are bound in the order 5, 4, 0, 1, 2, 3. The line, fill and transparency
             ' blocks below repeat that order, and each wall index must stay with its own check
             ' box, panel, split buttons and spins.
-            ctl3 = GetPanelNC30()
+            ctl3 = PanelNC30
             BindCheckBox(chk2, ctl3, Plot.Wall(5).Visible)
-            SetPanelNC31(DirectCast(ctl3, PanelNC))
-            SetCheckBoxNC49(DirectCast(chk2, CheckBoxNC))
+            PanelNC30 = DirectCast(ctl3, PanelNC)
+            CheckBoxNC48 = DirectCast(chk2, CheckBoxNC)
 
-            chk2 = GetCheckBoxNC46()
-            ctl3 = GetPanelNc14B()
+            chk2 = CheckBoxNC46
+            ctl3 = PanelNc14B
             BindCheckBox(chk2, ctl3, Plot.Wall(4).Visible)
-            SetPanelNC15(DirectCast(ctl3, PanelNC))
-            SetCheckBoxNC47(DirectCast(chk2, CheckBoxNC))
+            PanelNc14B = DirectCast(ctl3, PanelNC)
+            CheckBoxNC46 = DirectCast(chk2, CheckBoxNC)
 
-            chk2 = GetCheckBoxNc08B()
-            ctl3 = GetPanelNc98()
+            chk2 = CheckBoxNc08B
+            ctl3 = PanelNC98
             BindCheckBox(chk2, ctl3, Plot.Wall(0).Visible)
-            SetPanelNc99(DirectCast(ctl3, PanelNC))
-            SetCheckBoxNc09B(DirectCast(chk2, CheckBoxNC))
+            PanelNC98 = DirectCast(ctl3, PanelNC)
+            CheckBoxNc08B = DirectCast(chk2, CheckBoxNC)
 
-            chk2 = GetCheckBoxNc10B()
-            ctl3 = GetPanelNc82()
+            chk2 = CheckBoxNc10B
+            ctl3 = PanelNC82
             BindCheckBox(chk2, ctl3, Plot.Wall(1).Visible)
-            SetPanelNc83(DirectCast(ctl3, PanelNC))
-            SetCheckBoxNc11B(DirectCast(chk2, CheckBoxNC))
+            PanelNC82 = DirectCast(ctl3, PanelNC)
+            CheckBoxNc10B = DirectCast(chk2, CheckBoxNC)
 
-            chk2 = GetCheckBoxNc76()
-            ctl3 = GetPanelNc58()
+            chk2 = CheckBoxNc76
+            ctl3 = PanelNC58
             BindCheckBox(chk2, ctl3, Plot.Wall(2).Visible)
-            SetPanelNc59(DirectCast(ctl3, PanelNC))
-            SetCheckBoxNc77(DirectCast(chk2, CheckBoxNC))
+            PanelNC58 = DirectCast(ctl3, PanelNC)
+            CheckBoxNc76 = DirectCast(chk2, CheckBoxNC)
 
-            chk2 = GetCheckBoxNc78()
-            ctl3 = GetPanelNc422()
+            chk2 = CheckBoxNc78
+            ctl3 = PanelNc422
             BindCheckBox(chk2, ctl3, Plot.Wall(3).Visible)
-            SetPanelNc43(DirectCast(ctl3, PanelNC))
-            SetCheckBoxNc79(DirectCast(chk2, CheckBoxNC))
+            PanelNc422 = DirectCast(ctl3, PanelNC)
+            CheckBoxNc78 = DirectCast(chk2, CheckBoxNC)
 
             splitBtn = GetSplitButton42()
             BindLineGroupButton(splitBtn, Plot.Wall(5).LineGroups)
-            SetSplitButton43(splitBtn)
+            SplitButton42 = splitBtn
             splitBtn = GetSplitButton26()
             BindLineGroupButton(splitBtn, Plot.Wall(4).LineGroups)
-            SetSplitButton27(splitBtn)
+            SplitButton26 = splitBtn
             splitBtn = GetSplitButton02()
             BindLineGroupButton(splitBtn, Plot.Wall(0).LineGroups)
-            SetSplitButton033(splitBtn)
+            SplitButton02 = splitBtn
             splitBtn = GetSplitButton94()
             BindLineGroupButton(splitBtn, Plot.Wall(1).LineGroups)
-            SetSplitButton95(splitBtn)
+            SplitButton94 = splitBtn
             splitBtn = GetSplitButton70()
             BindLineGroupButton(splitBtn, Plot.Wall(2).LineGroups)
-            SetSplitButton71(splitBtn)
+            SplitButton70 = splitBtn
             splitBtn = GetSplitButton54()
             BindLineGroupButton(splitBtn, Plot.Wall(3).LineGroups)
-            SetSplitButton55(splitBtn)
+            SplitButton54 = splitBtn
 
-            splitBtn = GetSplitButton38()
+            splitBtn = SplitButton38
             BindFillSplitButton(splitBtn, Plot.Wall(5).FillFormat.Fill)
-            SetSplitButton39(splitBtn)
-            splitBtn = GetSplitButton222()
+            SplitButton38 = splitBtn
+            splitBtn = SplitButton222
             BindFillSplitButton(splitBtn, Plot.Wall(4).FillFormat.Fill)
-            SetSplitButton232(splitBtn)
-            splitBtn = GetSplitButton106()
+            SplitButton222 = splitBtn
+            splitBtn = SplitButton106
             BindFillSplitButton(splitBtn, Plot.Wall(0).FillFormat.Fill)
-            SetSplitButton107(splitBtn)
-            splitBtn = GetSplitButton90()
+            SplitButton106 = splitBtn
+            splitBtn = SplitButton90
             BindFillSplitButton(splitBtn, Plot.Wall(1).FillFormat.Fill)
-            SetSplitButton91(splitBtn)
-            splitBtn = GetSplitButton66()
+            SplitButton90 = splitBtn
+            splitBtn = SplitButton66
             BindFillSplitButton(splitBtn, Plot.Wall(2).FillFormat.Fill)
-            SetSplitButton672(splitBtn)
-            splitBtn = GetSplitButton50()
+            SplitButton66 = splitBtn
+            splitBtn = SplitButton50
             BindFillSplitButton(splitBtn, Plot.Wall(3).FillFormat.Fill)
-            SetSplitButton51(splitBtn)
+            SplitButton50 = splitBtn
 
-            spin = GetSpinBoxNC52()
+            spin = SpinBoxNC52
             BindSpinBoxValue(spin, Plot.Wall(5).Transparency)
-            SetSpinBoxNC53(spin)
-            spin = GetSpinBoxNc62B()
+            SpinBoxNC52 = spin
+            spin = SpinBoxNc62B
             BindSpinBoxValue(spin, Plot.Wall(4).Transparency)
-            SetSpinBoxNc63B(spin)
-            spin = GetSpinBoxNC60()
+            SpinBoxNc62B = spin
+            spin = SpinBoxNC60
             BindSpinBoxValue(spin, Plot.Wall(0).Transparency)
-            SetSpinBoxNC61(spin)
-            spin = GetSpinBoxNC58()
+            SpinBoxNC60 = spin
+            spin = SpinBoxNC58
             BindSpinBoxValue(spin, Plot.Wall(1).Transparency)
-            SetSpinBoxNC59(spin)
-            spin = GetSpinBoxNC56()
+            SpinBoxNC58 = spin
+            spin = SpinBoxNC56
             BindSpinBoxValue(spin, Plot.Wall(2).Transparency)
-            SetSpinBoxNC57(spin)
-            spin = GetSpinBoxNC54()
+            SpinBoxNC56 = spin
+            spin = SpinBoxNC54
             BindSpinBoxValue(spin, Plot.Wall(3).Transparency)
-            SetSpinBoxNC55(spin)
+            SpinBoxNC54 = spin
 
-            spin = GetSpinBoxNC34()
+            spin = SpinBoxNC34
             ' These spins read the fill transparency, while the spins above read each wall's own
             ' Transparency. Both exist for every wall.
             BindSpinBoxValue(spin, Plot.Wall(5).FillFormat.Transparency)
-            SetSpinBoxNC35(spin)
-            spin = GetSpinBoxNC18()
+            SpinBoxNC34 = spin
+            spin = SpinBoxNC18
             BindSpinBoxValue(spin, Plot.Wall(4).FillFormat.Transparency)
-            SetSpinBoxNC19(spin)
-            spin = GetSpinBoxNc102()
+            SpinBoxNC18 = spin
+            spin = SpinBoxNc102
             BindSpinBoxValue(spin, Plot.Wall(0).FillFormat.Transparency)
-            SetSpinBoxNc103(spin)
-            spin = GetSpinBoxNc86()
+            SpinBoxNc102 = spin
+            spin = SpinBoxNc86
             BindSpinBoxValue(spin, Plot.Wall(1).FillFormat.Transparency)
-            SetSpinBoxNc87(spin)
-            spin = GetSpinBoxNc62()
+            SpinBoxNc86 = spin
+            spin = SpinBoxNC62
             BindSpinBoxValue(spin, Plot.Wall(2).FillFormat.Transparency)
-            SetSpinBoxNc63(spin)
-            spin = GetSpinBoxNc46()
+            SpinBoxNC62 = spin
+            spin = SpinBoxNc46
             BindSpinBoxValue(spin, Plot.Wall(3).FillFormat.Transparency)
-            SetSpinBoxNc47(spin)
+            SpinBoxNc46 = spin
 
             'Lighting
             Dim lightingItems As String = StringTable.ReadString(80274)
-            cbo2 = GetComboBoxNC72()
+            cbo2 = ComboBoxNC72
             ' The enum's integer value is used directly as the list index. The order of the
             ' lighting items must match the enum values, so a value of 0 selects the first item
             ' and 1 the second.
             SetComboIndex(cbo2, lightingItems, CInt(Plot.LightingScheme))
-            SetComboBoxNC73(cbo2)
+            ComboBoxNC72 = cbo2
 
-            chk2 = GetCheckBoxNC74()
-            ctl3 = GetSplitButton662()
+            chk2 = CheckBoxNC74
+            ctl3 = SplitButton662
             ' SplitButton662 is first paired with UseCustomLightColor and then bound to
             ' CustomLightColor. Both steps store it through SetSplitButton67.
             BindCheckBox(chk2, ctl3, Plot.UseCustomLightColor)
-            SetSplitButton67(DirectCast(ctl3, SplitButton))
-            SetCheckBoxNC75(DirectCast(chk2, CheckBoxNC))
+            SplitButton662 = DirectCast(ctl3, SplitButton)
+            CheckBoxNC74 = DirectCast(chk2, CheckBoxNC)
 
-            splitBtn = GetSplitButton662()
+            splitBtn = SplitButton662
             BindFillSplitButton(splitBtn, Plot.CustomLightColor)
-            SetSplitButton67(splitBtn)
+            SplitButton662 = splitBtn
 
             'Fill strips
-            chk2 = GetCheckBoxNC80()
+            chk2 = CheckBoxNC80
             ' Fill strips 0 to 2 each get a check box with a paired panel, then a fill split
             ' button and a transparency spin further down.
-            ctl3 = GetPanelNC84()
+            ctl3 = PanelNC84
             BindCheckBox(chk2, ctl3, Plot.FillStrip(0).Visible)
-            SetPanelNC85(DirectCast(ctl3, PanelNC))
-            SetCheckBoxNC81(DirectCast(chk2, CheckBoxNC))
+            PanelNC84 = DirectCast(ctl3, PanelNC)
+            CheckBoxNC80 = DirectCast(chk2, CheckBoxNC)
 
-            chk2 = GetCheckBoxNC82()
-            ctl3 = GetPanelNc98B()
+            chk2 = CheckBoxNC82
+            ctl3 = PanelNc98B
             BindCheckBox(chk2, ctl3, Plot.FillStrip(1).Visible)
-            SetPanelNc99B(DirectCast(ctl3, PanelNC))
-            SetCheckBoxNC83(DirectCast(chk2, CheckBoxNC))
+            PanelNc98B = DirectCast(ctl3, PanelNC)
+            CheckBoxNC82 = DirectCast(chk2, CheckBoxNC)
 
-            chk2 = GetCheckBoxNc76B()
-            ctl3 = GetPanelNC90()
+            chk2 = CheckBoxNc76B
+            ctl3 = PanelNC90
             BindCheckBox(chk2, ctl3, Plot.FillStrip(2).Visible)
-            SetPanelNC91(DirectCast(ctl3, PanelNC))
-            SetCheckBoxNc77B(DirectCast(chk2, CheckBoxNC))
+            PanelNC90 = DirectCast(ctl3, PanelNC)
+            CheckBoxNc76B = DirectCast(chk2, CheckBoxNC)
 
-            splitBtn = GetSplitButton78()
+            splitBtn = SplitButton78
             BindFillSplitButton(splitBtn, Plot.FillStrip(0).FillFormat.Fill)
-            SetSplitButton79(splitBtn)
-            splitBtn = GetSplitButton100()
+            SplitButton78 = splitBtn
+            splitBtn = SplitButton100
             BindFillSplitButton(splitBtn, Plot.FillStrip(1).FillFormat.Fill)
-            SetSplitButton101(splitBtn)
-            splitBtn = GetSplitButton92()
+            SplitButton100 = splitBtn
+            splitBtn = SplitButton92
             BindFillSplitButton(splitBtn, Plot.FillStrip(2).FillFormat.Fill)
-            SetSplitButton93(splitBtn)
+            SplitButton92 = splitBtn
 
-            spin = GetSpinBoxNC88()
+            spin = SpinBoxNC88
             BindSpinBoxValue(spin, Plot.FillStrip(0).FillFormat.Transparency)
-            SetSpinBoxNC89(spin)
-            spin = GetSpinBoxNC104()
+            SpinBoxNC88 = spin
+            spin = SpinBoxNC104
             BindSpinBoxValue(spin, Plot.FillStrip(1).FillFormat.Transparency)
-            SetSpinBoxNC105(spin)
-            spin = GetSpinBoxNC96()
+            SpinBoxNC104 = spin
+            spin = SpinBoxNC96
             BindSpinBoxValue(spin, Plot.FillStrip(2).FillFormat.Transparency)
-            SetSpinBoxNC97(spin)
+            SpinBoxNC96 = spin
 
             ' This runs after the walls, lighting and fill strips have been read into their
             ' controls.
             ApplyLayout3D()
 
-            btn = GetButton4()
+            btn = Button4
             BindButtonClick(btn)
-            SetButton4(DirectCast(btn, ButtonNC))
-            btn = GetButton1()
+            Button4 = DirectCast(btn, ButtonNC)
+            btn = Button1
             BindButtonClick(btn)
-            SetButton12(DirectCast(btn, ButtonNC))
-            btn = GetButton23()
+            Button1 = DirectCast(btn, ButtonNC)
+            btn = Button23
             BindButtonClick(btn)
-            SetButton22(DirectCast(btn, ButtonNC))
-            btn = GetButton3()
+            Button23 = DirectCast(btn, ButtonNC)
+            btn = Button3
             BindButtonClick(btn)
-            SetButton33(DirectCast(btn, ButtonNC))
+            Button3 = DirectCast(btn, ButtonNC)
 
             ' The axis scale updates run only for axes 0, 1 and 2, after every control has been
             ' filled, and UpdateGridControls comes last.

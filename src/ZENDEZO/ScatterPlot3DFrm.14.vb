@@ -12,44 +12,44 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 	Friend Sub ApplyLayout3D()
 		Dim spinBox As RenlevoControls.SpinBoxNC = GetSpinBox4()
 		BindSpinBoxValue(spinBox, Plot.Layout3D.Elevation)
-		SetSpinBox42(spinBox)
+		SpinBox4 = spinBox
 
 		spinBox = GetSpinBox12()
 		BindSpinBoxValue(spinBox, Plot.Layout3D.Rotation)
-		SetSpinBox15(spinBox)
+		SpinBox12 = spinBox
 
 		spinBox = GetSpinBox22()
 		BindSpinBoxValue(spinBox, Plot.Layout3D.Perspective)
-		SetSpinBox2(spinBox)
+		SpinBox22 = spinBox
 
 		spinBox = GetSpinBox3()
 		BindSpinBoxValue(spinBox, Plot.Layout3D.Depth)
-		SetSpinBox32(spinBox)
+		SpinBox3 = spinBox
 
 		spinBox = GetSpinBox52()
 		BindSpinBoxValue(spinBox, Plot.Layout3D.Width)
-		SetSpinBox5(spinBox)
+		SpinBox52 = spinBox
 
-		Dim checkBox As System.Windows.Forms.CheckBox = GetCheckBox1()
+		Dim checkBox As System.Windows.Forms.CheckBox = CheckBox1
 		' The enum goes through an Integer copy, so a change BindCheckBox makes to it reaches the
 		' settings only through the assignment below.
 		Dim yesNoValue As Integer = CInt(Plot.Layout3D.Orthogonal)
 		BindCheckBox(checkBox, yesNoValue)
 		Plot.Layout3D.Orthogonal = CType(yesNoValue, Enums._YesNo)
 		' This cast throws unless the check box is a CheckBoxNC.
-		SetCheckBox17(CType(checkBox, RenlevoControls.CheckBoxNC))
+		CheckBox1 = CType(checkBox, RenlevoControls.CheckBoxNC)
 
 		spinBox = GetSpinBox8()
 		BindSpinBoxValue(spinBox, Plot.Layout3D.Height)
-		SetSpinBox8(spinBox)
+		SpinBox8 = spinBox
 
 		spinBox = GetSpinBox6()
 		BindSpinBoxValue(spinBox, Plot.Layout3D.LightElevation)
-		SetSpinBox62(spinBox)
+		SpinBox6 = spinBox
 
 		spinBox = GetSpinBox7()
 		BindSpinBoxValue(spinBox, Plot.Layout3D.LightRotation)
-		SetSpinBox72(spinBox)
+		SpinBox7 = spinBox
 
 		LoadLayoutRadios()
 		UpdateControlStates()

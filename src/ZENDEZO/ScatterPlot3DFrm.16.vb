@@ -10,22 +10,22 @@ Partial Public Class ScatterPlot3DFrm
         Dim jtemp As Boolean
         ' Label102, SpinBox52 and Label9 stay enabled unless CheckBox1 and RadioButton2 are both
         ' checked.
-        jtemp = Not (GetCheckBox1().Checked And GetRadioButton2().Checked)
-        GetLabel102().Enabled = jtemp
+        jtemp = Not (CheckBox1.Checked And GetRadioButton2().Checked)
+        Label102.Enabled = jtemp
         GetSpinBox52().Enabled = jtemp
-        GetLabel9().Enabled = jtemp
+        Label9.Enabled = jtemp
         ' The CheckBox1 group depends on RadioButton2 alone, whatever CheckBox1 holds.
         jtemp = GetRadioButton2().Checked
-        GetCheckBox1().Enabled = jtemp
-        GetLabel82().Enabled = jtemp
+        CheckBox1.Enabled = jtemp
+        Label82.Enabled = jtemp
         GetSpinBox4().Enabled = jtemp
-        GetLabel72().Enabled = jtemp
+        Label72.Enabled = jtemp
         GetSpinBox12().Enabled = jtemp
-        GetLabel5().Enabled = jtemp
+        Label5.Enabled = jtemp
         GetSpinBox3().Enabled = jtemp
-        GetLabel11().Enabled = jtemp
+        Label11.Enabled = jtemp
         GetSpinBox7().Enabled = jtemp
-        GetLabel162().Enabled = jtemp
+        Label162.Enabled = jtemp
     End Sub
     Private Sub UpdateGridControls()
         ' All six flags are reset first, so a flag set on an earlier call cannot keep a button
@@ -91,35 +91,35 @@ Partial Public Class ScatterPlot3DFrm
 
         'Finally, disable or enable the option
         If _intValue13 = 0 Then
-            GetScatterButton11().Enabled = False
+            ScatterButton11.Enabled = False
         Else
-            GetScatterButton11().Enabled = True
+            ScatterButton11.Enabled = True
         End If
         If _intValue14 = 0 Then
-            GetScatterButton12().Enabled = False
+            ScatterButton12.Enabled = False
         Else
-            GetScatterButton12().Enabled = True
+            ScatterButton12.Enabled = True
         End If
         If _auxMajorEnabled = 0 Then
-            GetButtonSlot26().Enabled = False
+            ButtonSlot26.Enabled = False
         Else
-            GetButtonSlot26().Enabled = True
+            ButtonSlot26.Enabled = True
         End If
 
         If _intValue16 = 0 Then
-            GetScatterButton15().Enabled = False
+            ScatterButton15.Enabled = False
         Else
-            GetScatterButton15().Enabled = True
+            ScatterButton15.Enabled = True
         End If
         If _intValue17 = 0 Then
-            GetButtonFirst().Enabled = False
+            ButtonFirst.Enabled = False
         Else
-            GetButtonFirst().Enabled = True
+            ButtonFirst.Enabled = True
         End If
         If _auxMinorEnabled = 0 Then
-            GetButtonSlot21().Enabled = False
+            ButtonSlot21.Enabled = False
         Else
-            GetButtonSlot21().Enabled = True
+            ButtonSlot21.Enabled = True
         End If
 
     End Sub

@@ -74,11 +74,11 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
             ' These are attached before the Checked assignments, so LayoutRadioChanged runs for
             ' the initial layout as well.
             AddHandler GetRadioButton2().CheckedChanged, AddressOf LayoutRadioChanged
-            AddHandler GetRadioButton1().CheckedChanged, AddressOf LayoutRadioChanged
+            AddHandler RadioButton1.CheckedChanged, AddressOf LayoutRadioChanged
         End If
         ' Any display value other than Show_2D selects the 3D radio.
         If Plot.Layout3D.Display = Enums._Display.Show_2D Then
-            GetRadioButton1().Checked = True
+            RadioButton1.Checked = True
         Else
             GetRadioButton2().Checked = True
         End If
@@ -137,11 +137,11 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
                 Plot.Axis(3).Scale = GetScatterComboBox1().SelectedIndex + 1
                 Select Case Plot.Axis(3).Scale
                     Case 1
-                        GetScatterPanel5().Enabled = False
+                        ScatterPanel5.Enabled = False
                         GetButton04().Enabled = True
                         GetButton03().Enabled = True
                     Case 2
-                        GetScatterPanel5().Enabled = True
+                        ScatterPanel5.Enabled = True
                         ' On a log scale these buttons stay enabled only while LogFormat is 0.
                         If Plot.Axis(2).LogFormat = 0 Then
                             GetButton04().Enabled = True
@@ -156,11 +156,11 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
                 Plot.Axis(1).Scale = GetComboBoxFirst().SelectedIndex + 1
                 Select Case Plot.Axis(1).Scale
                     Case 1
-                        GetPanelFirst().Enabled = False
+                        PanelFirst.Enabled = False
                         GetButton012().Enabled = True
                         GetButton022().Enabled = True
                     Case 2
-                        GetPanelFirst().Enabled = True
+                        PanelFirst.Enabled = True
                         If Plot.Axis(0).LogFormat = 0 Then
                             GetButton012().Enabled = True
                             GetButton022().Enabled = True
@@ -170,13 +170,13 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
                         End If
                 End Select
             Case 2
-                Plot.Axis(4).Scale = GetComboBoxSlot49().SelectedIndex + 1
+                Plot.Axis(4).Scale = ComboBoxSlot49.SelectedIndex + 1
                 Select Case Plot.Axis(4).Scale
                     Case 1
-                        GetPanelSlot50().Enabled = False
+                        PanelSlot50.Enabled = False
                         GetButtonSlot28().Enabled = True
                     Case 2
-                        GetPanelSlot50().Enabled = True
+                        PanelSlot50.Enabled = True
                         If Plot.Axis(4).LogFormat = 0 Then
                             GetButtonSlot28().Enabled = True
                         Else
@@ -242,7 +242,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
         s(47) = StringTable.ReadString(63376)
         s(48) = StringTable.ReadString(24508)
 
-        GetListBoxSecond().Items.Clear()
+        ListBoxSecond.Items.Clear()
 
 
 		Dim k As Integer
@@ -262,12 +262,12 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 		Dim j As Integer
 		For j = 0 To Plot.NumPaintListBoxOrder
 			' Every stored order value must lie in 0 to 48, or this lookup goes out of bounds.
-			k = GetListBoxSecond().Items.Add(s(Plot.PaintListBoxOrder(j)))
+			k = ListBoxSecond.Items.Add(s(Plot.PaintListBoxOrder(j)))
         Next
-		GetListBoxSecond().SelectedIndex = selectedIndex
+		ListBoxSecond.SelectedIndex = selectedIndex
 	End Sub
     Private Sub FillLegendEntryList(ByVal selectedIndex As Integer)
-        GetListBoxFirst().Items.Clear()
+        ListBoxFirst.Items.Clear()
         ' Only slots 0 to 3 are filled, so NumEntryOrder must be at least 3. Every EntryOrder
         ' value must be 0 to 3.
         Dim s(Plot.Legend.NumEntryOrder) As String
@@ -277,8 +277,8 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
         s(3) = StringTable.ReadString(26815)
 		Dim j As Integer
 		Dim k As Integer
-        For j = 0 To Plot.Legend.NumEntryOrder : k = GetListBoxFirst().Items.Add(s(Plot.Legend.EntryOrder(j))) : Next
-        GetListBoxFirst().SelectedIndex = selectedIndex
+        For j = 0 To Plot.Legend.NumEntryOrder : k = ListBoxFirst.Items.Add(s(Plot.Legend.EntryOrder(j))) : Next
+        ListBoxFirst.SelectedIndex = selectedIndex
 	End Sub
     Private Sub EmptyHandler()
     End Sub

@@ -44,7 +44,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 	Private Sub OnRelayButtonClick(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
 		
 		' Runs the export button's own Click path, so both buttons behave the same.
-		GetExportButton().PerformClick()
+		ExportButton.PerformClick()
 		
 	End Sub
 	Private Sub OnRefreshChartClick(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
@@ -56,12 +56,12 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
             ' legend dock step below repeats that cycle.
             Dim chart As NChartControl = GetChart1()
             ChartBuilder.FitChartToContent(Plot.PlotData, Plot.Legend, Plot.PlotWidth, Plot.PlotHeight, chart, True)
-            SetChart1(chart)
+            Chart1 = chart
 
             Dim showLegend As Boolean = GetShowLegendCheckBox().Checked
             chart = GetChart1()
             ChartHelpers.ApplyChartDock(showLegend, chart, True, 0)
-            SetChart1(chart)
+            Chart1 = chart
 
 		End If
 		
@@ -92,7 +92,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 
             Dim chart As NChartControl = GetChart1()
             ChartBuilder.SetCursorForElement(chartElement, chart)
-            SetChart1(chart)
+            Chart1 = chart
         End If
         
     End Sub
@@ -148,30 +148,30 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
         GetComboBoxEleventh().Text = StringTable.ReadString(350196)
         GetComboBox3().Text = StringTable.ReadString(350196)
 
-        GetCheckBoxNc11().Checked = False
-        GetCheckBoxNc18().Checked = False
-        GetCheckBoxNc15().Checked = False
-        GetCheckBoxNc13().Checked = False
-        GetCheckBoxNc17().Checked = False
+        CheckBoxNc11.Checked = False
+        CheckBoxNc18.Checked = False
+        CheckBoxNc15.Checked = False
+        CheckBoxNc13.Checked = False
+        CheckBoxNc17.Checked = False
 
         GetComboBoxEighth().Text = StringTable.ReadString(350196)
         GetComboBox4().Text = StringTable.ReadString(350196)
 
-        GetCheckBox28().Checked = False
-        GetCheckBox26().Checked = False
-        GetCheckBoxNc04().Checked = False
-        GetCheckBoxNc08().Checked = False
-        GetCheckBoxNc06().Checked = False
+        CheckBox28.Checked = False
+        CheckBox26.Checked = False
+        CheckBoxNc04.Checked = False
+        CheckBoxNc08.Checked = False
+        CheckBoxNc06.Checked = False
 
         GetComboBoxSlot40().Text = StringTable.ReadString(350196)
         GetComboBoxNC108().Text = StringTable.ReadString(350196)
 
-        GetCheckBoxNC48().Checked = False
-        GetCheckBoxNC46().Checked = False
-        GetCheckBoxNC08Alt().Checked = False
-        GetCheckBoxNC10().Checked = False
-        GetCheckBoxNc76().Checked = False
-        GetCheckBoxNc78().Checked = False
+        CheckBoxNC48.Checked = False
+        CheckBoxNC46.Checked = False
+        CheckBoxNC08Alt.Checked = False
+        CheckBoxNC10.Checked = False
+        CheckBoxNc76.Checked = False
+        CheckBoxNc78.Checked = False
 
         _flag7 = True
         If bUpdate Then
@@ -192,30 +192,30 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
         GetComboBoxEleventh().Text = StringTable.ReadString(83264)
         GetComboBox3().Text = StringTable.ReadString(83264)
 
-        GetCheckBoxNc11().Checked = False
-        GetCheckBoxNc18().Checked = False
-        GetCheckBoxNc15().Checked = False
-        GetCheckBoxNc13().Checked = False
-        GetCheckBoxNc17().Checked = False
+        CheckBoxNc11.Checked = False
+        CheckBoxNc18.Checked = False
+        CheckBoxNc15.Checked = False
+        CheckBoxNc13.Checked = False
+        CheckBoxNc17.Checked = False
 
         GetComboBoxEighth().Text = StringTable.ReadString(83264)
         GetComboBox4().Text = StringTable.ReadString(83264)
 
-        GetCheckBox28().Checked = False
-        GetCheckBox26().Checked = False
-        GetCheckBoxNc04().Checked = False
-        GetCheckBoxNc08().Checked = False
-        GetCheckBoxNc06().Checked = False
+        CheckBox28.Checked = False
+        CheckBox26.Checked = False
+        CheckBoxNc04.Checked = False
+        CheckBoxNc08.Checked = False
+        CheckBoxNc06.Checked = False
 
         GetComboBoxSlot40().Text = StringTable.ReadString(83279)
         GetComboBoxNC108().Text = StringTable.ReadString(83264)
 
-        GetCheckBoxNC48().Checked = True
-        GetCheckBoxNC46().Checked = False
-        GetCheckBoxNC08Alt().Checked = True
-        GetCheckBoxNC10().Checked = False
-        GetCheckBoxNc76().Checked = True
-        GetCheckBoxNc78().Checked = False
+        CheckBoxNC48.Checked = True
+        CheckBoxNC46.Checked = False
+        CheckBoxNC08Alt.Checked = True
+        CheckBoxNC10.Checked = False
+        CheckBoxNc76.Checked = True
+        CheckBoxNc78.Checked = False
 
         _flag7 = True
         If bUpdate Then

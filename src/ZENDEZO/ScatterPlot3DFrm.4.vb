@@ -19,14 +19,14 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 
         Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
         GetShowLegendCheckBox().Checked = GlobalSettings.ShowYAxis
-        GetButton32().Visible = GlobalSettings.CurrentProjectInfo.LicenseLevel = Licensing.myLicense.Test
-        If _plotSettings.Params.ShowNoInt = 0 Then GetCheckBox05().Visible = False
+        Button32.Visible = GlobalSettings.CurrentProjectInfo.LicenseLevel = Licensing.myLicense.Test
+        If _plotSettings.Params.ShowNoInt = 0 Then CheckBox05.Visible = False
         If _plotSettings.Params.ShowAlpha = 0 Then
-            GetAlphaLabel().Visible = False
-            GetAlphaTextBox().Visible = False
-            GetAlphaUpDown().Visible = False
-            GetLabel37().Visible = False
-            GetPopulationSigmaTextBox().Visible = False
+            AlphaLabel.Visible = False
+            AlphaTextBox.Visible = False
+            AlphaUpDown.Visible = False
+            Label37.Visible = False
+            PopulationSigmaTextBox.Visible = False
         End If
         Select Case _plotSettings.Params.GraphicsInitType
             Case 1
@@ -80,7 +80,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
         AxisHelper.SetAxisLabels(Plot.Axis, _plotSettings.Params.Labels)
         ' This must come after the Select Case, because the heading line copies the visibility
         ' that branch gave the eighth orange button.
-        GetMainHeadingLine().Visible = GetOrangeButtonEighth().Visible
+        MainHeadingLine.Visible = GetOrangeButtonEighth().Visible
         _statusText = StringTable.ReadString(47414)
 
         LoadButtonAndLabelTexts()
@@ -101,16 +101,16 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
             ' splitter, and _intValue21 follows its current distance.
             _intValue21 = _intValue22
             GetMainSplitter().SplitterDistance = _intValue22
-            GetInnerSplitter().SplitterDistance = ImageFactory.ScaleValue(117)
+            InnerSplitter.SplitterDistance = ImageFactory.ScaleValue(117)
 
             GetMainSplitter().IsSplitterFixed = False
-            GetInnerSplitter().IsSplitterFixed = True
+            InnerSplitter.IsSplitterFixed = True
             GetMainSplitContainer().IsSplitterFixed = False
             GetMainSplitContainer().Panel1MinSize = GlobalSettings.DefaultUpdateCheckDays
             GetMainSplitContainer().Panel2MinSize = 0
             If GlobalSettings.CurrentUserInfo.UseInfoPanel Then
-                GetRectangleShape1().Location = New Point(ImageFactory.ScaleValue(GetRectangleShape1().Left), ImageFactory.Get(GetRectangleShape1().Top) + 1)
-                GetRectangleShape1().Size = New System.Drawing.Size(ImageFactory.ScaleValue(GetRectangleShape1().Width), ImageFactory.Get(GetRectangleShape1().Height))
+                RectangleShape1.Location = New Point(ImageFactory.ScaleValue(RectangleShape1.Left), ImageFactory.Get(RectangleShape1.Top) + 1)
+                RectangleShape1.Size = New System.Drawing.Size(ImageFactory.ScaleValue(RectangleShape1.Width), ImageFactory.Get(RectangleShape1.Height))
                 ImageFactory.SetControlHeight(Me, GetComboBox8().Height + 2)
             End If
         End If
@@ -126,18 +126,18 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
         ' Each chart is read through its getter, changed, and then written back with the setter.
         Dim chart As NChartControl = GetChart1()
         ChartBuilder.FitChartToContent(Plot.PlotData, Plot.Legend, Plot.PlotWidth, Plot.PlotHeight, chart, True)
-        SetChart1(chart)
+        Chart1 = chart
         chart = GetChart1()
         ChartHelpers.ApplyChartDock(GlobalSettings.ShowYAxis, chart, False, 0)
-        SetChart1(chart)
+        Chart1 = chart
 
-        Dim legendPanel As Panel = GetLegendPanel()
-        Dim orangeButton As RenlevoControls.ButtonOrange = GetOrangeButton()
-        Dim menuItem As ToolStripMenuItem = GetMenuItem1()
+        Dim legendPanel As Panel = LegendPanel
+        Dim orangeButton As RenlevoControls.ButtonOrange = OrangeButton
+        Dim menuItem As ToolStripMenuItem = MenuItem1
         CurveFitting.AddVideoMenuItems(legendPanel, orangeButton, menuItem)
-        SetMenuItem1(menuItem)
-        SetOrangeButton(orangeButton)
-        SetLegendPanel(CType(legendPanel, RenlevoControls.PanelNC))
+        MenuItem1 = menuItem
+        OrangeButton = orangeButton
+        LegendPanel = CType(legendPanel, RenlevoControls.PanelNC)
 
         ' The companion 3D form is sized, docked and shown only when LegendColumns is 1.
         If GlobalSettings.LegendColumns = 1 Then
@@ -204,11 +204,11 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
         If Not _flag6 Then
             g = GetMainSplitter()
             ChartHelpers.SetSplitPanelCollapse(_intValue21, g)
-            SetMainSplitter(g)
+            MainSplitter = g
         End If
         g = GetMainSplitContainer()
         ChartHelpers.UpdateSplitFixedPanel(g)
-        SetMainSplitContainer(g)
+        MainSplitContainer = g
     End Sub
 
     Private Sub OnSplitterMoved(d As System.Object, e As System.Windows.Forms.SplitterEventArgs)
@@ -221,7 +221,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
             _intValue21 = GetMainSplitter().SplitterDistance
             Dim g As SplitContainer = GetMainSplitter()
             ChartHelpers.SetSplitPanelCollapse(_intValue21, g)
-            SetMainSplitter(g)
+            MainSplitter = g
         End If
     End Sub
 

@@ -5,13 +5,12 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class ScatterPlot3DFrm
     Inherits System.Windows.Forms.Form
 
-    Dim _extentDirty%
 
     ''' <summary>
     ''' These maps are read at list index + 1, so slot 0 does not stand for any list row. For
     ''' example, list row 0 maps through element 1.
     ''' </summary>
-    Dim _intArray2%(), ItemIndexMap%(), _vertLabIndex%()
+    Dim _intArray2%(), _vertLabIndex%()
 
     Private Sub ComboBoxTextChanged(ByVal d As Object, ByVal e As System.EventArgs)
 
@@ -25,80 +24,80 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
                 ' The edited text goes to whichever text label is selected in the other list, not
                 ' to a fixed label.
                 Plot.Legend.TLab(ItemIndexMap(GetCheckedListBoxNc1().SelectedIndex + 1)).TxT.Text = GetComboC().Text
-            Case GetComboBox9().Name
-                Plot.Axis(0).Label.Text = GetComboBox9().Text
-            Case GetComboBoxNc22().Name
-                Plot.Axis(1).Label.Text = GetComboBoxNc22().Text
-            Case GetComboBox10().Name
-                Plot.Axis(3).Label.Text = GetComboBox10().Text
-            Case GetComboBoxNc1().Name
-                Plot.Axis(2).Label.Text = GetComboBoxNc1().Text
-            Case GetComboBoxSlot45().Name
-                Plot.Axis(4).Label.Text = GetComboBoxSlot45().Text
+            Case ComboBox9.Name
+                Plot.Axis(0).Label.Text = ComboBox9.Text
+            Case ComboBoxNc22.Name
+                Plot.Axis(1).Label.Text = ComboBoxNc22.Text
+            Case comboBox10.Name
+                Plot.Axis(3).Label.Text = comboBox10.Text
+            Case ComboBoxNc1.Name
+                Plot.Axis(2).Label.Text = ComboBoxNc1.Text
+            Case ComboBoxSlot45.Name
+                Plot.Axis(4).Label.Text = ComboBoxSlot45.Text
             Case GetComboBox8().Name
                 Plot.Labs.Title1(3).Text = GetComboBox8().Text
-            Case GetComboBox72().Name
-                Plot.Labs.Title2(3).Text = GetComboBox72().Text
-            Case GetComboBox6().Name
-                Plot.Labs.Title1(2).Text = GetComboBox6().Text
-            Case GetComboBox53().Name
-                Plot.Labs.Title2(2).Text = GetComboBox53().Text
-            Case GetComboBox43().Name
-                Plot.Legend.Label.Text = GetComboBox43().Text
-            Case GetComboBoxNc5().Name
-                Plot.Legend.Label2.Text = GetComboBoxNc5().Text
-            Case GetComboBoxFourth().Name
+            Case ComboBox72.Name
+                Plot.Labs.Title2(3).Text = ComboBox72.Text
+            Case ComboBox6.Name
+                Plot.Labs.Title1(2).Text = ComboBox6.Text
+            Case ComboBox53.Name
+                Plot.Labs.Title2(2).Text = ComboBox53.Text
+            Case ComboBox43.Name
+                Plot.Legend.Label.Text = ComboBox43.Text
+            Case ComboBoxNC5.Name
+                Plot.Legend.Label2.Text = ComboBoxNC5.Text
+            Case ComboBoxFourth.Name
                 ' Axes 2 and 3 share one reference maximum. Axis 3 copies from axis 2 after the
                 ' assignment, so both end up with the same stored value.
-                Plot.Axis(2).Ref.MaxHold = GetComboBoxFourth().Text
+                Plot.Axis(2).Ref.MaxHold = ComboBoxFourth.Text
                 Plot.Axis(3).Ref.MaxHold = Plot.Axis(2).Ref.MaxHold
-            Case GetComboBoxFifth().Name
-                Plot.Axis(2).Ref.MinHold = GetComboBoxFifth().Text
+            Case ComboBoxFifth.Name
+                Plot.Axis(2).Ref.MinHold = ComboBoxFifth.Text
                 Plot.Axis(3).Ref.MinHold = Plot.Axis(2).Ref.MinHold
-            Case GetComboBoxSixth().Name
-                Plot.Axis(0).Ref.MaxHold = GetComboBoxSixth().Text
+            Case ComboBoxSixth.Name
+                Plot.Axis(0).Ref.MaxHold = ComboBoxSixth.Text
                 ' Axes 0 and 1 are paired the same way. Axis 4 keeps its own reference values.
                 Plot.Axis(1).Ref.MaxHold = Plot.Axis(0).Ref.MaxHold
-            Case GetComboBoxSeventh().Name
-                Plot.Axis(0).Ref.MinHold = GetComboBoxSeventh().Text
+            Case ComboBoxSeventh.Name
+                Plot.Axis(0).Ref.MinHold = ComboBoxSeventh.Text
                 Plot.Axis(1).Ref.MinHold = Plot.Axis(0).Ref.MinHold
-            Case GetComboBoxNc6().Name
-                Plot.Axis(4).Ref.MaxHold = GetComboBoxNc6().Text
-            Case GetComboBoxNc8().Name
-                Plot.Axis(4).Ref.MinHold = GetComboBoxNc8().Text
+            Case ComboBoxNC6.Name
+                Plot.Axis(4).Ref.MaxHold = ComboBoxNC6.Text
+            Case ComboBoxNc8.Name
+                Plot.Axis(4).Ref.MinHold = ComboBoxNc8.Text
             ' Either box of a pair rebuilds the whole crossing string from both boxes, joined by
             ' string-table entry 78222. Editing one half therefore keeps the other half.
             Case GetComboBoxEleventh().Name, GetComboBox3().Name
                 Plot.Axis(2).CrossesAxis = GetComboBoxEleventh().Text & StringTable.ReadString(78222) & GetComboBox3().Text
-            Case GetComboBoxTenth().Name, GetComboBox22().Name
-                Plot.Axis(3).CrossesAxis = GetComboBoxTenth().Text & StringTable.ReadString(78222) & GetComboBox22().Text
+            Case ComboBoxTenth.Name, ComboBox22.Name
+                Plot.Axis(3).CrossesAxis = ComboBoxTenth.Text & StringTable.ReadString(78222) & ComboBox22.Text
             Case GetComboBoxEighth().Name, GetComboBox4().Name
                 Plot.Axis(0).CrossesAxis = GetComboBoxEighth().Text & StringTable.ReadString(78222) & GetComboBox4().Text
-            Case GetComboBoxNinth().Name, GetComboBox52().Name
-                Plot.Axis(1).CrossesAxis = GetComboBoxNinth().Text & StringTable.ReadString(78222) & GetComboBox52().Text
+            Case ComboBoxNinth.Name, ComboBox52.Name
+                Plot.Axis(1).CrossesAxis = ComboBoxNinth.Text & StringTable.ReadString(78222) & ComboBox52.Text
             Case GetComboBoxSlot40().Name, GetComboBoxNC108().Name
                 Plot.Axis(4).CrossesAxis = GetComboBoxSlot40().Text & StringTable.ReadString(78222) & GetComboBoxNC108().Text
-            Case GetComboBoxThirteenth().Name
+            Case ComboBoxThirteenth.Name
                 ' The flag is set before CDbl runs. If the text is not numeric, such as empty
                 ' text, CDbl throws. The flag stays set, the limit keeps its old value, and no
                 ' redraw happens.
                 _extentDirty = 1
-                Plot.Limits.XMin = CDbl(GetComboBoxThirteenth().Text)
-            Case GetComboBoxTwelfth().Name
+                Plot.Limits.XMin = CDbl(ComboBoxThirteenth.Text)
+            Case ComboBoxTwelfth.Name
                 _extentDirty = 1
-                Plot.Limits.XMax = CDbl(GetComboBoxTwelfth().Text)
-            Case GetLegendComboBox().Name
+                Plot.Limits.XMax = CDbl(ComboBoxTwelfth.Text)
+            Case LegendComboBox.Name
                 _extentDirty = 1
-                Plot.Limits.YMin = CDbl(GetLegendComboBox().Text)
-            Case GetAxisComboBox().Name
+                Plot.Limits.YMin = CDbl(LegendComboBox.Text)
+            Case AxisComboBox.Name
                 _extentDirty = 1
-                Plot.Limits.YMax = CDbl(GetAxisComboBox().Text)
-            Case GetComboBox022().Name
+                Plot.Limits.YMax = CDbl(AxisComboBox.Text)
+            Case ComboBox022.Name
                 _extentDirty = 1
-                Plot.Limits.ZMin = CDbl(GetComboBox022().Text)
-            Case GetComboBox032().Name
+                Plot.Limits.ZMin = CDbl(ComboBox022.Text)
+            Case ComboBox032.Name
                 _extentDirty = 1
-                Plot.Limits.ZMax = CDbl(GetComboBox032().Text)
+                Plot.Limits.ZMax = CDbl(ComboBox032.Text)
         End Select
         ' Every accepted edit redraws immediately, including edits from boxes that match no case.
         RedrawChart(False)
@@ -122,10 +121,10 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
                         ' The edit panel is enabled only while its item is shown or active.
                         If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
                             .Show = 0
-                            GetPanelL().Enabled = False
+                            PanelL.Enabled = False
                         Else
                             .Show = 1
-                            GetPanelL().Enabled = True
+                            PanelL.Enabled = True
                         End If
                     End With
                 End With
@@ -187,10 +186,10 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
                 With Plot.Line(e.Index + 1)
                     If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
                         .Active = 0
-                        get_Panel2().Enabled = False
+                        Panel2.Enabled = False
                     Else
                         .Active = 1
-                        get_Panel2().Enabled = True
+                        Panel2.Enabled = True
                     End If
                 End With
                 ' The legend list is rebuilt because it depends on which lines are active.
@@ -200,10 +199,10 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
                 With Plot.ExtraSymbols.Ref(e.Index + 1)
                     If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
                         .Active = 0
-                        get_Panel5().Enabled = False
+                        Panel5.Enabled = False
                     Else
                         .Active = 1
-                        get_Panel5().Enabled = True
+                        Panel5.Enabled = True
                     End If
                 End With
                 ' Symbol legend entries follow the active reference symbols, so they are refreshed
@@ -214,10 +213,10 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
                 With Plot.Labs.Comments(e.Index + 1)
                     If e.NewValue = System.Windows.Forms.CheckState.Unchecked Then
                         .Active = 0
-                        get_Panel4().Enabled = False
+                        Panel4.Enabled = False
                     Else
                         .Active = 1
-                        get_Panel4().Enabled = True
+                        Panel4.Enabled = True
                     End If
                 End With
                 RedrawChart(False)

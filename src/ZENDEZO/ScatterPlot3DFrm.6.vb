@@ -17,48 +17,48 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 
 			Select Case DirectCast(d, TextBox).Name
 				'TEXT LINE
-				Case get_TextBox4().Name
+				Case TextBox4.Name
 					' List positions start at 0 and plot collections at 1, so SelectedIndex is
 					' shifted by one.
-					Plot.Line(GetCheckedListBoxNc5().SelectedIndex + 1).X1 = get_TextBox4().Text
-				Case get_TextBox2().Name
-					Plot.Line(GetCheckedListBoxNc5().SelectedIndex + 1).X2 = get_TextBox2().Text
-				Case get_TextBox3().Name
-					Plot.Line(GetCheckedListBoxNc5().SelectedIndex + 1).Y1 = get_TextBox3().Text
-				Case get_TextBox1().Name
-					Plot.Line(GetCheckedListBoxNc5().SelectedIndex + 1).Y2 = get_TextBox1().Text
+					Plot.Line(GetCheckedListBoxNc5().SelectedIndex + 1).X1 = TextBox4.Text
+				Case TextBox2.Name
+					Plot.Line(GetCheckedListBoxNc5().SelectedIndex + 1).X2 = TextBox2.Text
+				Case TextBox3.Name
+					Plot.Line(GetCheckedListBoxNc5().SelectedIndex + 1).Y1 = TextBox3.Text
+				Case TextBox1.Name
+					Plot.Line(GetCheckedListBoxNc5().SelectedIndex + 1).Y2 = TextBox1.Text
 
 					'TEXT COMMENT
-				Case get_TextBox5().Name
-					Plot.Labs.Comments(GetCheckedListBoxNc7().SelectedIndex + 1).Text = get_TextBox5().Text
+				Case TextBox5.Name
+					Plot.Labs.Comments(GetCheckedListBoxNc7().SelectedIndex + 1).Text = TextBox5.Text
 					' Keep the list caption the same as the comment text.
-					GetCheckedListBoxNc7().Items(GetCheckedListBoxNc7().SelectedIndex) = get_TextBox5().Text
+					GetCheckedListBoxNc7().Items(GetCheckedListBoxNc7().SelectedIndex) = TextBox5.Text
 
-				Case get_TextBox7().Name
+				Case TextBox7.Name
 					With Plot.Labs.Comments(GetCheckedListBoxNc7().SelectedIndex + 1)
 						' Positions are kept per layout type; only the current layout's value
 						' changes.
-						.LocationV(.LayType) = get_TextBox7().Text
+						.LocationV(.LayType) = TextBox7.Text
 					End With
-				Case get_TextBox6().Name
+				Case TextBox6.Name
 					With Plot.Labs.Comments(GetCheckedListBoxNc7().SelectedIndex + 1)
-						.LocationH(.LayType) = get_TextBox6().Text
+						.LocationH(.LayType) = TextBox6.Text
 					End With
 
 					'TEXT SYMBOL
-				Case get_TextBox9().Name
+				Case TextBox9.Name
 					i = GetCheckedListBoxNc6().SelectedIndex + 1
-					Plot.ExtraSymbols.Ref(i).LocationX = get_TextBox9().Text 'Symbol Reference X Location 
-				Case get_TextBox8().Name
+					Plot.ExtraSymbols.Ref(i).LocationX = TextBox9.Text 'Symbol Reference X Location 
+				Case TextBox8.Name
 					j = GetCheckedListBoxNc6().SelectedIndex + 1
-					Plot.ExtraSymbols.Ref(j).LocationY = get_TextBox8().Text 'Symbol Reference Y Location 
+					Plot.ExtraSymbols.Ref(j).LocationY = TextBox8.Text 'Symbol Reference Y Location 
 
 					'TEXT LEGEND
-				Case get_TextBox10().Name
+				Case TextBox10.Name
 					' The group list shows groups in GroupOrder, so map the list position to the
 					' group index.
 					m = Plot.Legend.GroupOrder(GetCheckedListBoxNc4().SelectedIndex + 1)
-					Plot.Legend.GLab(m).TxT.Text = get_TextBox10().Text
+					Plot.Legend.GLab(m).TxT.Text = TextBox10.Text
 				Case GetTextBoxNc1().Name
 					' ItemIndexMap turns the 1-based list position into the TLab index.
 					Plot.Legend.TLab(ItemIndexMap(GetCheckedListBoxNc1().SelectedIndex + 1)).CombiningText = GetTextBoxNc1().Text

@@ -20,25 +20,25 @@ Namespace ZENDEZO
 
             myControlName = CType(sender, RenlevoControls.SpinBoxNC).Name
             Select Case myControlName
-                Case GetSpinBox2().Name
+                Case SpinBox2.Name
                     ' The stored value is one less than the shown value, so showing 3 stores 2.
-                    Plot.Spline.Option1 = CInt(GetSpinBox2().Value - 1)
-                Case GetSpinBox1().Name
-                    Plot.Loess.Option2 = CInt(GetSpinBox1().Value - 1)
-                Case GetSpinBox05().Name
+                    Plot.Spline.Option1 = CInt(SpinBox2.Value - 1)
+                Case SpinBox1.Name
+                    Plot.Loess.Option2 = CInt(SpinBox1.Value - 1)
+                Case SpinBox05.Name
                     ' CInt rounds a Decimal half to even, so 2.5 stores 2 and 3.5 stores 4. A
                     ' value outside the Integer range throws OverflowException.
-                    Plot.Loess.Option1 = CInt(GetSpinBox05().Value)
-                Case GetSpinBox04().Name
-                    Plot.Loess.Option3 = CInt(GetSpinBox04().Value)
-                Case GetSpinBox06().Name
-                    Plot.Loess.NumCalcs = CInt(GetSpinBox06().Value)
-                Case GetSpinBox32().Name
-                    Plot.Line45FillTransparency = CInt(GetSpinBox32().Value)
-                Case GetSpinBox022().Name
-                    Plot.Poly.Option1 = CInt(GetSpinBox022().Value)
-                Case GetSpinBox032().Name
-                    Plot.MedSmooth.Option1 = CInt(GetSpinBox032().Value)
+                    Plot.Loess.Option1 = CInt(SpinBox05.Value)
+                Case SpinBox04.Name
+                    Plot.Loess.Option3 = CInt(SpinBox04.Value)
+                Case SpinBox06.Name
+                    Plot.Loess.NumCalcs = CInt(SpinBox06.Value)
+                Case SpinBox32.Name
+                    Plot.Line45FillTransparency = CInt(SpinBox32.Value)
+                Case SpinBox022.Name
+                    Plot.Poly.Option1 = CInt(SpinBox022.Value)
+                Case SpinBox032.Name
+                    Plot.MedSmooth.Option1 = CInt(SpinBox032.Value)
                 Case GetSpinBox01().Name
                     ' One spin box keeps NumCalcs equal across all eight fitted elements. A new
                     ' fitted element needs its own line here to stay in step.
@@ -50,72 +50,72 @@ Namespace ZENDEZO
                     Plot.Poly.NumCalcs = CInt(GetSpinBox01().Value)
                     Plot.Spline.NumCalcs = CInt(GetSpinBox01().Value)
                     Plot.MedSmooth.NumCalcs = CInt(GetSpinBox01().Value)
-                Case GetSpinBoxRegressionAlpha().Name
+                Case SpinBoxRegressionAlpha.Name
                     ' Alpha uses CDbl rather than CInt, so fractions survive. With CInt, 0.05
                     ' would become 0.
-                    Plot.CLInd.Alpha = CDbl(GetSpinBoxRegressionAlpha().Value)
-                Case GetSpinBoxConfidenceBandAlpha().Name
-                    Plot.ConBand.Alpha = CDbl(GetSpinBoxConfidenceBandAlpha().Value)
-                Case GetSpinBoxMeanAlpha().Name
-                    Plot.CLMean.Alpha = CDbl(GetSpinBoxMeanAlpha().Value)
-                Case GetSpinBoxEllipseAlpha().Name
-                    Plot.ProbEllipse.Alpha = CDbl(GetSpinBoxEllipseAlpha().Value)
-                Case get_SpinBox1().Name
+                    Plot.CLInd.Alpha = CDbl(SpinBoxRegressionAlpha.Value)
+                Case SpinBoxConfidenceBandAlpha.Name
+                    Plot.ConBand.Alpha = CDbl(SpinBoxConfidenceBandAlpha.Value)
+                Case SpinBoxMeanAlpha.Name
+                    Plot.CLMean.Alpha = CDbl(SpinBoxMeanAlpha.Value)
+                Case SpinBoxEllipseAlpha.Name
+                    Plot.ProbEllipse.Alpha = CDbl(SpinBoxEllipseAlpha.Value)
+                Case SpinBox1.Name
                     ' Comments is indexed from SelectedIndex + 1. With nothing selected,
                     ' SelectedIndex is -1, so entry 0 is written. Rotation, ShiftV and ShiftH are
                     ' stored per the comment's own LayType, so each layout type keeps its own
                     ' value.
                     With Plot.Labs.Comments(GetCheckedListBoxNc7().SelectedIndex + 1)
-                        .Rotation(.LayType) = CInt(get_SpinBox1().Value)
+                        .Rotation(.LayType) = CInt(SpinBox1.Value)
                     End With
-                Case get_SpinBox2().Name
+                Case SpinBox2.Name
                     With Plot.Labs.Comments(GetCheckedListBoxNc7().SelectedIndex + 1)
-                        .ShiftV(.LayType) = CInt(get_SpinBox2().Value)
+                        .ShiftV(.LayType) = CInt(SpinBox2.Value)
                     End With
-                Case get_SpinBox3().Name
+                Case SpinBox3.Name
                     With Plot.Labs.Comments(GetCheckedListBoxNc7().SelectedIndex + 1)
-                        .ShiftH(.LayType) = CInt(get_SpinBox3().Value)
+                        .ShiftH(.LayType) = CInt(SpinBox3.Value)
                     End With
-                Case GetSpinBox10().Name
-                    Plot.PD.DataWidth = CInt(GetSpinBox10().Value)
+                Case SpinBox10.Name
+                    Plot.PD.DataWidth = CInt(SpinBox10.Value)
                     ' _flag8 is set only when data width or height changes.
                     _flag8 = True
-                Case GetSpinBox09().Name
-                    Plot.PD.DataHeight = CInt(GetSpinBox09().Value)
+                Case SpinBox09.Name
+                    Plot.PD.DataHeight = CInt(SpinBox09.Value)
                     _flag8 = True
-                Case GetSpinBox042().Name
+                Case SpinBox042.Name
                     ' Each margin spin box writes one fixed index. The indices are not in case
                     ' order (3 comes before 2), so moving a control to another case changes which
                     ' margin it sets.
-                    Plot.Legend.MarginInside(0) = CInt(GetSpinBox042().Value)
-                Case GetSpinBox023().Name
-                    Plot.Legend.MarginInside(1) = CInt(GetSpinBox023().Value)
-                Case GetSpinBox033().Name
-                    Plot.Legend.MarginInside(3) = CInt(GetSpinBox033().Value)
-                Case GetSpinBox013().Name
-                    Plot.Legend.MarginInside(2) = CInt(GetSpinBox013().Value)
-                Case GetSpinBox052().Name
-                    Plot.Legend.MarginInsideBetweenColumns = CInt(GetSpinBox052().Value)
-                Case GetSpinBox062().Name
-                    Plot.Legend.MarginInsideBetweenSymText = CInt(GetSpinBox062().Value)
-                Case GetSpinBox62().Name
-                    Plot.Legend.Margin(0) = CInt(GetSpinBox62().Value)
-                Case GetSpinBox5().Name
-                    Plot.Legend.Margin(1) = CInt(GetSpinBox5().Value)
-                Case GetSpinBox42().Name
-                    Plot.Legend.Margin(3) = CInt(GetSpinBox42().Value)
-                Case GetSpinBox72().Name
-                    Plot.Legend.Margin(2) = CInt(GetSpinBox72().Value)
-                Case GetSpinBoxNc1().Name
+                    Plot.Legend.MarginInside(0) = CInt(SpinBox042.Value)
+                Case SpinBox023.Name
+                    Plot.Legend.MarginInside(1) = CInt(SpinBox023.Value)
+                Case SpinBox033.Name
+                    Plot.Legend.MarginInside(3) = CInt(SpinBox033.Value)
+                Case SpinBox013.Name
+                    Plot.Legend.MarginInside(2) = CInt(SpinBox013.Value)
+                Case SpinBox052.Name
+                    Plot.Legend.MarginInsideBetweenColumns = CInt(SpinBox052.Value)
+                Case SpinBox062.Name
+                    Plot.Legend.MarginInsideBetweenSymText = CInt(SpinBox062.Value)
+                Case SpinBox62.Name
+                    Plot.Legend.Margin(0) = CInt(SpinBox62.Value)
+                Case SpinBox5.Name
+                    Plot.Legend.Margin(1) = CInt(SpinBox5.Value)
+                Case SpinBox42.Name
+                    Plot.Legend.Margin(3) = CInt(SpinBox42.Value)
+                Case SpinBox72.Name
+                    Plot.Legend.Margin(2) = CInt(SpinBox72.Value)
+                Case SpinBoxNc1.Name
                     ' In this handler, entry 0 of SLab, GLab, TLab and VLab is written only by its
                     ' own spin box. Entries for a selected list item go through a map.
-                    Plot.Legend.SLab(0).SymbolSize = CInt(GetSpinBoxNc1().Value)
+                    Plot.Legend.SLab(0).SymbolSize = CInt(SpinBoxNc1.Value)
                 Case GetSpinBox03().Name
                     ' The list position plus one is mapped through _intArray2, so the display
                     ' order of GetCheckedListBoxNc2 need not match SLab storage order.
                     Plot.Legend.SLab(_intArray2(GetCheckedListBoxNc2().SelectedIndex + 1)).SymbolSize = CInt(GetSpinBox03().Value)
-                Case get_SpinBox4().Name
-                    Plot.Legend.GLab(0).SymbolSize = CInt(get_SpinBox4().Value)
+                Case SpinBox4.Name
+                    Plot.Legend.GLab(0).SymbolSize = CInt(SpinBox4.Value)
                 Case GetSpinBoxNc2().Name
                     ' ItemIndexMap plays the same role for TLab, and _vertLabIndex for VLab.
                     Plot.Legend.TLab(ItemIndexMap(GetCheckedListBoxNc1().SelectedIndex + 1)).VerticalSpace = CInt(GetSpinBoxNc2().Value)
@@ -123,73 +123,73 @@ Namespace ZENDEZO
                     Plot.Legend.VLab(_vertLabIndex(GetCheckedListBoxNc3().SelectedIndex + 1)).VerticalSpace = CInt(GetSpinBoxNc3().Value)
                 Case GetSpinBoxNc4().Name
                     Plot.Legend.SLab(_intArray2(GetCheckedListBoxNc2().SelectedIndex + 1)).VerticalSpace = CInt(GetSpinBoxNc4().Value)
-                Case GetSpinD().Name
-                    Plot.Legend.TLab(0).Width = CInt(GetSpinD().Value)
+                Case SpinD.Name
+                    Plot.Legend.TLab(0).Width = CInt(SpinD.Value)
                 Case GetSpinA().Name
                     Plot.Legend.TLab(ItemIndexMap(GetCheckedListBoxNc1().SelectedIndex + 1)).Width = CInt(GetSpinA().Value)
-                Case GetSpinC().Name
-                    Plot.Legend.TLab(0).Length = CInt(GetSpinC().Value)
+                Case SpinC.Name
+                    Plot.Legend.TLab(0).Length = CInt(SpinC.Value)
                 Case GetSpinB().Name
                     Plot.Legend.TLab(ItemIndexMap(GetCheckedListBoxNc1().SelectedIndex + 1)).Length = CInt(GetSpinB().Value)
-                Case GetSpinBox012().Name
-                    Plot.Legend.VLab(0).Width = CInt(GetSpinBox012().Value)
+                Case SpinBox012.Name
+                    Plot.Legend.VLab(0).Width = CInt(SpinBox012.Value)
                 Case GetSpinF().Name
                     Plot.Legend.VLab(_vertLabIndex(GetCheckedListBoxNc3().SelectedIndex + 1)).Width = CInt(GetSpinF().Value)
-                Case GetSpinBox02().Name
-                    Plot.Legend.VLab(0).Length = CInt(GetSpinBox02().Value)
+                Case SpinBox02.Name
+                    Plot.Legend.VLab(0).Length = CInt(SpinBox02.Value)
                 Case GetSpinE().Name
                     Plot.Legend.VLab(_vertLabIndex(GetCheckedListBoxNc3().SelectedIndex + 1)).Length = CInt(GetSpinE().Value)
-                Case GetSpinBox14().Name
-                    Plot.PD.Margin(3) = CInt(GetSpinBox14().Value)
-                Case GetSpinBox13().Name
-                    Plot.PD.Margin(2) = CInt(GetSpinBox13().Value)
-                Case GetSpinBox122().Name
-                    Plot.PD.Margin(0) = CInt(GetSpinBox122().Value)
-                Case GetSpinBox11().Name
-                    Plot.PD.Margin(1) = CInt(GetSpinBox11().Value)
-                Case GetSpinBox08().Name
-                    Plot.PD.BackgroundTransparency = CInt(GetSpinBox08().Value)
-                Case GetSpinBox07().Name
-                    Plot.PD.InteriorTransparency = CInt(GetSpinBox07().Value)
-                Case GetSpinBoxNc().Name
-                    Plot.Legend.Transparency = CInt(GetSpinBoxNc().Value)
-                Case get_SpinBox().Name
+                Case SpinBox14.Name
+                    Plot.PD.Margin(3) = CInt(SpinBox14.Value)
+                Case SpinBox13.Name
+                    Plot.PD.Margin(2) = CInt(SpinBox13.Value)
+                Case SpinBox122.Name
+                    Plot.PD.Margin(0) = CInt(SpinBox122.Value)
+                Case SpinBox11.Name
+                    Plot.PD.Margin(1) = CInt(SpinBox11.Value)
+                Case SpinBox08.Name
+                    Plot.PD.BackgroundTransparency = CInt(SpinBox08.Value)
+                Case SpinBox07.Name
+                    Plot.PD.InteriorTransparency = CInt(SpinBox07.Value)
+                Case SpinBoxNc.Name
+                    Plot.Legend.Transparency = CInt(SpinBoxNc.Value)
+                Case SpinBox.Name
                     ' _extentDirty is set for both the group count and the points-per-group count.
                     _extentDirty = 1
-                    Plot.Ex.NumGroups = CInt(get_SpinBox().Value)
-                Case GetSpinBoxFirst().Name
+                    Plot.Ex.NumGroups = CInt(SpinBox.Value)
+                Case SpinBoxFirst.Name
                     _extentDirty = 1
-                    Plot.Ex.NumPointsPerGroup = CInt(GetSpinBoxFirst().Value)
-                Case GetSpinBoxNC60().Name
-                    Plot.Wall(0).Transparency = CInt(GetSpinBoxNC60().Value)
-                Case GetSpinBoxNC58().Name
-                    Plot.Wall(1).Transparency = CInt(GetSpinBoxNC58().Value)
-                Case GetSpinBoxNC56().Name
-                    Plot.Wall(2).Transparency = CInt(GetSpinBoxNC56().Value)
-                Case GetSpinBoxNC54().Name
-                    Plot.Wall(3).Transparency = CInt(GetSpinBoxNC54().Value)
-                Case GetSpinBoxNC62().Name
-                    Plot.Wall(4).Transparency = CInt(GetSpinBoxNC62().Value)
-                Case GetSpinBoxNC52().Name
-                    Plot.Wall(5).Transparency = CInt(GetSpinBoxNC52().Value)
-                Case GetSpinBoxNc102().Name
-                    Plot.Wall(0).FillFormat.Transparency = CInt(GetSpinBoxNc102().Value)
-                Case GetSpinBoxNc86().Name
-                    Plot.Wall(1).FillFormat.Transparency = CInt(GetSpinBoxNc86().Value)
-                Case GetSpinBoxNc62Fill().Name
-                    Plot.Wall(2).FillFormat.Transparency = CInt(GetSpinBoxNc62Fill().Value)
-                Case GetSpinBoxNc46().Name
-                    Plot.Wall(3).FillFormat.Transparency = CInt(GetSpinBoxNc46().Value)
-                Case GetSpinBoxNC18().Name
-                    Plot.Wall(4).FillFormat.Transparency = CInt(GetSpinBoxNC18().Value)
-                Case GetSpinBoxNC34().Name
-                    Plot.Wall(5).FillFormat.Transparency = CInt(GetSpinBoxNC34().Value)
-                Case GetSpinBoxNC88().Name
-                    Plot.FillStrip(0).FillFormat.Transparency = CInt(GetSpinBoxNC88().Value)
-                Case GetSpinBoxNC104().Name
-                    Plot.FillStrip(1).FillFormat.Transparency = CInt(GetSpinBoxNC104().Value)
-                Case GetSpinBoxNC96().Name
-                    Plot.FillStrip(2).FillFormat.Transparency = CInt(GetSpinBoxNC96().Value)
+                    Plot.Ex.NumPointsPerGroup = CInt(SpinBoxFirst.Value)
+                Case SpinBoxNC60.Name
+                    Plot.Wall(0).Transparency = CInt(SpinBoxNC60.Value)
+                Case SpinBoxNC58.Name
+                    Plot.Wall(1).Transparency = CInt(SpinBoxNC58.Value)
+                Case SpinBoxNC56.Name
+                    Plot.Wall(2).Transparency = CInt(SpinBoxNC56.Value)
+                Case SpinBoxNC54.Name
+                    Plot.Wall(3).Transparency = CInt(SpinBoxNC54.Value)
+                Case SpinBoxNC62.Name
+                    Plot.Wall(4).Transparency = CInt(SpinBoxNC62.Value)
+                Case SpinBoxNC52.Name
+                    Plot.Wall(5).Transparency = CInt(SpinBoxNC52.Value)
+                Case SpinBoxNc102.Name
+                    Plot.Wall(0).FillFormat.Transparency = CInt(SpinBoxNc102.Value)
+                Case SpinBoxNc86.Name
+                    Plot.Wall(1).FillFormat.Transparency = CInt(SpinBoxNc86.Value)
+                Case SpinBoxNc62Fill.Name
+                    Plot.Wall(2).FillFormat.Transparency = CInt(SpinBoxNc62Fill.Value)
+                Case SpinBoxNc46.Name
+                    Plot.Wall(3).FillFormat.Transparency = CInt(SpinBoxNc46.Value)
+                Case SpinBoxNC18.Name
+                    Plot.Wall(4).FillFormat.Transparency = CInt(SpinBoxNC18.Value)
+                Case SpinBoxNC34.Name
+                    Plot.Wall(5).FillFormat.Transparency = CInt(SpinBoxNC34.Value)
+                Case SpinBoxNC88.Name
+                    Plot.FillStrip(0).FillFormat.Transparency = CInt(SpinBoxNC88.Value)
+                Case SpinBoxNC104.Name
+                    Plot.FillStrip(1).FillFormat.Transparency = CInt(SpinBoxNC104.Value)
+                Case SpinBoxNC96.Name
+                    Plot.FillStrip(2).FillFormat.Transparency = CInt(SpinBoxNC96.Value)
                 Case GetSpinBox4().Name
                     ' Layout3D values use CDbl and keep fractional parts.
                     Plot.Layout3D.Width = CDbl(GetSpinBox4().Value)

@@ -105,36 +105,36 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 		Select Case Q
 			' SelectedIndex is stored as the setting code, so each combo's item order must match
 			' the code order; with no selection -1 is stored.
-			Case GetComboBox23().Name
-				Plot.ConnFill.FillDirection = GetComboBox23().SelectedIndex
-			Case GetRegFillComboBox().Name
-				Plot.RegFill.FillDirection = GetRegFillComboBox().SelectedIndex
-			Case GetComboBox12().Name
-				Plot.LoessFill.FillDirection = GetComboBox12().SelectedIndex
-			Case GetComboBox42().Name
-				Plot.MedSmoothFill.FillDirection = GetComboBox42().SelectedIndex
-			Case GetComboBox32().Name
-				Plot.PolyFill.FillDirection = GetComboBox32().SelectedIndex
-			Case GetComboBox62().Name
-				Plot.Line45FillDirection = GetComboBox62().SelectedIndex
-			Case GetComboBox5().Name
-				Plot.SplineFill.FillDirection = GetComboBox5().SelectedIndex
-			Case GetComboBox013().Name
-				Plot.ConnLine.Option1 = GetComboBox013().SelectedIndex
-			Case GetComboD().Name
-				Plot.Legend.VLabColorSource = GetComboD().SelectedIndex
-			Case GetComboBox012().Name
-				Plot.Legend.VLabWidthSource = GetComboBox012().SelectedIndex
+			Case ComboBox23.Name
+				Plot.ConnFill.FillDirection = ComboBox23.SelectedIndex
+			Case RegFillComboBox.Name
+				Plot.RegFill.FillDirection = RegFillComboBox.SelectedIndex
+			Case ComboBox12.Name
+				Plot.LoessFill.FillDirection = ComboBox12.SelectedIndex
+			Case ComboBox42.Name
+				Plot.MedSmoothFill.FillDirection = ComboBox42.SelectedIndex
+			Case ComboBox32.Name
+				Plot.PolyFill.FillDirection = ComboBox32.SelectedIndex
+			Case ComboBox62.Name
+				Plot.Line45FillDirection = ComboBox62.SelectedIndex
+			Case ComboBox5.Name
+				Plot.SplineFill.FillDirection = ComboBox5.SelectedIndex
+			Case ComboBox013.Name
+				Plot.ConnLine.Option1 = ComboBox013.SelectedIndex
+			Case ComboD.Name
+				Plot.Legend.VLabColorSource = ComboD.SelectedIndex
+			Case ComboBox012.Name
+				Plot.Legend.VLabWidthSource = ComboBox012.SelectedIndex
 				' Width source 0 disables the width panel.
 				If Plot.Legend.VLabWidthSource = 0 Then
 					GetPanel043().Enabled = False
 				Else
 					GetPanel043().Enabled = True
 				End If
-			Case GetComboE().Name
-				Plot.Legend.SLabColorSource = GetComboE().SelectedIndex
-			Case GetViewComboBox().Name
-				Plot.Legend.ActiveOnlyIfMultiGroups = GetViewComboBox().SelectedIndex
+			Case ComboE.Name
+				Plot.Legend.SLabColorSource = ComboE.SelectedIndex
+			Case ViewComboBox.Name
+				Plot.Legend.ActiveOnlyIfMultiGroups = ViewComboBox.SelectedIndex
 			Case GetComboBoxNc12().Name
 				' List rows are offset by one into ItemIndexMap: row 2 reads ItemIndexMap(3). With
 				' no row selected, SelectedIndex is -1 and element 0 is read.
@@ -143,63 +143,63 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 			Case GetComboBoxNc2().Name
 				Dim Groups As Integer = ItemIndexMap(GetCheckedListBoxNc1().SelectedIndex + 1)
 				Plot.Legend.TLab(Groups).LabelOrder = GetComboBoxNc2().SelectedIndex
-			Case GetComboBoxNc4().Name
-				Plot.Legend.EntryDirection = GetComboBoxNc4().SelectedIndex
-			Case GetComboBoxNc3().Name
-				Plot.Legend.NumColumns = GetComboBoxNc3().SelectedIndex
-			Case GetComboB().Name
-				Plot.Legend.TLabColorSource = GetComboB().SelectedIndex
-			Case GetComboA().Name
-				Plot.Legend.TLabWidthSource = GetComboA().SelectedIndex
+			Case ComboBoxNC4.Name
+				Plot.Legend.EntryDirection = ComboBoxNC4.SelectedIndex
+			Case ComboBoxNc3.Name
+				Plot.Legend.NumColumns = ComboBoxNc3.SelectedIndex
+			Case ComboB.Name
+				Plot.Legend.TLabColorSource = ComboB.SelectedIndex
+			Case ComboA.Name
+				Plot.Legend.TLabWidthSource = ComboA.SelectedIndex
 				If Plot.Legend.TLabWidthSource = 0 Then
 					GetPanelD().Enabled = False
 				Else
 					GetPanelD().Enabled = True
 				End If
 
-			Case GetComboBox01().Name
-				Plot.Legend.GLabColorSource = GetComboBox01().SelectedIndex
-			Case GetComboBox02().Name
-				Plot.Legend.GLabUseActualSymSize = GetComboBox02().SelectedIndex
-			Case GetComboBox03().Name
-				Plot.Legend.GLabSymDisplayType = GetComboBox03().SelectedIndex
-			Case GetComboBox05().Name
-				Plot.Legend.SLabUseActualSymSize = GetComboBox05().SelectedIndex
-			Case GetComboBox04().Name
-				Plot.Legend.SLabDisplayAsSquares = GetComboBox04().SelectedIndex
+			Case ComboBox01.Name
+				Plot.Legend.GLabColorSource = ComboBox01.SelectedIndex
+			Case ComboBox02.Name
+				Plot.Legend.GLabUseActualSymSize = ComboBox02.SelectedIndex
+			Case ComboBox03.Name
+				Plot.Legend.GLabSymDisplayType = ComboBox03.SelectedIndex
+			Case ComboBox05.Name
+				Plot.Legend.SLabUseActualSymSize = ComboBox05.SelectedIndex
+			Case ComboBox04.Name
+				Plot.Legend.SLabDisplayAsSquares = ComboBox04.SelectedIndex
 			Case GetScatterComboBox1().Name
 				' Axis groups: scale 0 covers axes 2 and 3, scale 1 covers axes 0 and 1, scale 2
 				' covers axis 4 alone.
 				UpdateAxisScale(0)
-			Case GetScatterComboBox2().Name
+			Case ScatterComboBox2.Name
 				' Axis 2 copies axis 3 so the pair keeps one log base; a base change does not
 				' rescale, a format change does.
-				Plot.Axis(3).LogBaseId = GetScatterComboBox2().SelectedIndex
+				Plot.Axis(3).LogBaseId = ScatterComboBox2.SelectedIndex
 				Plot.Axis(2).LogBaseId = Plot.Axis(3).LogBaseId
-			Case GetScatterComboBox3().Name
-				Plot.Axis(3).LogFormat = GetScatterComboBox3().SelectedIndex
+			Case ScatterComboBox3.Name
+				Plot.Axis(3).LogFormat = ScatterComboBox3.SelectedIndex
 				Plot.Axis(2).LogFormat = Plot.Axis(3).LogFormat
 				UpdateAxisScale(0)
 			Case GetComboBoxFirst().Name
 				UpdateAxisScale(1)
-			Case GetComboBoxSecond().Name
-				Plot.Axis(0).LogBaseId = GetComboBoxSecond().SelectedIndex
+			Case ComboBoxSecond.Name
+				Plot.Axis(0).LogBaseId = ComboBoxSecond.SelectedIndex
 				Plot.Axis(1).LogBaseId = Plot.Axis(0).LogBaseId
-			Case GetComboBoxThird().Name
-				Plot.Axis(0).LogFormat = GetComboBoxThird().SelectedIndex
+			Case ComboBoxThird.Name
+				Plot.Axis(0).LogFormat = ComboBoxThird.SelectedIndex
 				Plot.Axis(1).LogFormat = Plot.Axis(0).LogFormat
 				UpdateAxisScale(1)
-			Case GetComboBoxSlot49().Name
+			Case ComboBoxSlot49.Name
 				UpdateAxisScale(2)
-			Case GetComboBoxSlot52().Name
-				Plot.Axis(4).LogBaseId = GetComboBoxSlot52().SelectedIndex
-			Case GetComboBoxSlot53().Name
-				Plot.Axis(4).LogFormat = GetComboBoxSlot53().SelectedIndex
+			Case ComboBoxSlot52.Name
+				Plot.Axis(4).LogBaseId = ComboBoxSlot52.SelectedIndex
+			Case ComboBoxSlot53.Name
+				Plot.Axis(4).LogFormat = ComboBoxSlot53.SelectedIndex
 				UpdateAxisScale(2)
-			Case GetComboBox7().Name
-				Plot.DataLabelPosition = GetComboBox7().SelectedIndex
-			Case GetComboBoxNC72().Name
-				Plot.LightingScheme = GetComboBoxNC72().SelectedIndex
+			Case ComboBox7.Name
+				Plot.DataLabelPosition = ComboBox7.SelectedIndex
+			Case ComboBoxNC72.Name
+				Plot.LightingScheme = ComboBoxNC72.SelectedIndex
 		End Select
 		' Runs for every combo, including names matched by no Case.
 		RedrawChart(False)

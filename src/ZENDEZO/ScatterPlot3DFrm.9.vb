@@ -73,93 +73,93 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 			Case GetSplitButton022().Name
 				button = GetSplitButton022()
 				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.PlotData.BackgroundFrame)
-				SetSplitButton02(button)
+				SplitButton022 = button
 			Case GetSplitButton1().Name
 				button = GetSplitButton1()
 				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Line45.Line)
-				SetSplitButton1(button)
+				SplitButton1 = button
 			Case GetSplitButton01().Name
 				button = GetSplitButton01()
 				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Axis(0).Line)
-				SetSplitButton012(button)
+				SplitButton01 = button
 			Case GetSplitButton12().Name
 				button = GetSplitButton12()
 				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Axis(1).Line)
-				SetSplitButton12(button)
+				SplitButton12 = button
 			Case GetSplitButton23().Name
 				button = GetSplitButton23()
 				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Axis(3).Line)
-				SetSplitButton2(button)
+				SplitButton23 = button
 			Case GetSplitButton023().Name
 				button = GetSplitButton023()
 				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Axis(2).Line)
-				SetSplitButton022(button)
+				SplitButton023 = button
 			Case GetSplitButtonSlot39().Name
 				button = GetSplitButtonSlot39()
 				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Axis(4).Line)
-				SetSplitButtonSlot39(button)
+				SplitButtonSlot39 = button
 			Case GetSplitButton().Name
 				button = GetSplitButton()
 				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Legend.Frame)
-				SetSplitButton(button)
+				SplitButton = button
 			Case GetSplitButton04().Name
 				button = GetSplitButton04()
 				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Axis(0).GridMajor.Line)
-				SetSplitButton04(button)
+				SplitButton04 = button
 				' Axis 1's major grid takes axis 0's line as it stands after the call above, so
 				' one button styles both grids. Keep this after that call.
 				Plot.Axis(1).GridMajor.Line = Plot.Axis(0).GridMajor.Line.Clone
 			Case GetSplitButton03().Name
 				button = GetSplitButton03()
 				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Axis(0).GridMinor.Line)
-				SetSplitButton032(button)
+				SplitButton03 = button
 				' Axis 1's minor grid follows axis 0's minor grid, copied after the call above.
 				Plot.Axis(1).GridMinor.Line = Plot.Axis(0).GridMinor.Line.Clone
 			Case GetSplitButton06().Name
 				button = GetSplitButton06()
 				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Axis(2).GridMajor.Line)
-				SetSplitButton06(button)
+				SplitButton06 = button
 				' Axis 3's major grid follows axis 2 in the same way, and must also come after the
 				' call above.
 				Plot.Axis(3).GridMajor.Line = Plot.Axis(2).GridMajor.Line.Clone
 			Case GetSplitButton05().Name
 				button = GetSplitButton05()
 				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Axis(2).GridMinor.Line)
-				SetSplitButton05(button)
+				SplitButton05 = button
 				' Axis 3's minor grid follows axis 2's minor grid, copied after the call above.
 				Plot.Axis(3).GridMinor.Line = Plot.Axis(2).GridMinor.Line.Clone
 			Case GetSplitButton24().Name
 				button = GetSplitButton24()
 				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Axis(4).GridMajor.Line)
-				SetSplitButton25(button)
+				SplitButton24 = button
 			Case GetSplitButton22().Name
 				button = GetSplitButton22()
 				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Axis(4).GridMinor.Line)
-				SetSplitButton23(button)
+				SplitButton22 = button
 			Case GetSplitButton02().Name
 				button = GetSplitButton02()
 				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Wall(0).Line)
-				SetSplitButton033(button)
+				SplitButton02 = button
 			Case GetSplitButton94().Name
 				button = GetSplitButton94()
 				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Wall(1).Line)
-				SetSplitButton95(button)
+				SplitButton94 = button
 			Case GetSplitButton70().Name
 				button = GetSplitButton70()
 				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Wall(2).Line)
-				SetSplitButton71(button)
+				SplitButton70 = button
 			Case GetSplitButton54().Name
 				button = GetSplitButton54()
 				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Wall(3).Line)
-				SetSplitButton55(button)
+				SplitButton54 = button
 			Case GetSplitButton26().Name
 				button = GetSplitButton26()
 				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Wall(4).Line)
-				SetSplitButton27(button)
+				SplitButton26 = button
 			Case GetSplitButton42().Name
 				button = GetSplitButton42()
 				PlotRenderer3.DrawStyledLinePreview(Index, button, Plot.Wall(5).Line)
-				SetSplitButton43(button)
+				SplitButton42 = button
 		End Select
 		' Redraws once after any branch, even when no name matched.
 		RedrawChart(False)

@@ -22,67 +22,67 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 			If ThisRad.Checked Then
 				WhichOne = ThisRad.Name
 				Select Case WhichOne
-					Case GetRadioButtonSlot1().Name
+					Case RadioButtonSlot1.Name
 						SurfacePlot.Legend.Inside = 0
 						SurfacePlot.Legend.Position = 0
-					Case GetGridRadio().Name
+					Case GridRadio.Name
 						SurfacePlot.Legend.Inside = 0
 						SurfacePlot.Legend.Position = 1
-					Case GetColorRadio().Name
+					Case ColorRadio.Name
 						SurfacePlot.Legend.Inside = 0
 						SurfacePlot.Legend.Position = 2
-					Case GetBarRadio().Name
+					Case BarRadio.Name
 						SurfacePlot.Legend.Inside = 0
 						SurfacePlot.Legend.Position = 3
-					Case GetLineRadio().Name
+					Case LineRadio.Name
 						SurfacePlot.Legend.Inside = 0
 						SurfacePlot.Legend.Position = 4
-					Case GetPointsRadio().Name
+					Case PointsRadio.Name
 						SurfacePlot.Legend.Inside = 0
 						SurfacePlot.Legend.Position = 5
-					Case GetSurfaceRadio().Name
+					Case SurfaceRadio.Name
 						SurfacePlot.Legend.Inside = 0
 						SurfacePlot.Legend.Position = 6
-					Case GetZAxisRadio().Name
+					Case ZAxisRadio.Name
 						SurfacePlot.Legend.Inside = 0
 						SurfacePlot.Legend.Position = 7
-					Case GetYAxisRadio().Name
+					Case YAxisRadio.Name
 						SurfacePlot.Legend.Inside = 0
 						SurfacePlot.Legend.Position = 8
-					Case GetShadedRadio().Name
+					Case ShadedRadio.Name
 						SurfacePlot.Legend.Inside = 0
 						SurfacePlot.Legend.Position = 9
-					Case GetContourRadio().Name
+					Case ContourRadio.Name
 						SurfacePlot.Legend.Inside = 0
 						SurfacePlot.Legend.Position = 10
-					Case GetWireframeRadio().Name
+					Case WireframeRadio.Name
 						SurfacePlot.Legend.Inside = 0
 						SurfacePlot.Legend.Position = 11
-					Case GetXAxisRadio().Name
+					Case XAxisRadio.Name
 						SurfacePlot.Legend.Inside = 1
 						SurfacePlot.Legend.Position = 0
-					Case GetRadioButtonSlot9().Name
+					Case RadioButtonSlot9.Name
 						SurfacePlot.Legend.Inside = 1
 						SurfacePlot.Legend.Position = 1
-					Case GetRadioButtonSlot8().Name
+					Case RadioButtonSlot8.Name
 						SurfacePlot.Legend.Inside = 1
 						SurfacePlot.Legend.Position = 2
-					Case GetRadioButtonSlot4().Name
+					Case RadioButtonSlot4.Name
 						SurfacePlot.Legend.Inside = 1
 						SurfacePlot.Legend.Position = 3
-					Case GetRadioButtonSlot3().Name
+					Case RadioButtonSlot3.Name
 						SurfacePlot.Legend.Inside = 1
 						SurfacePlot.Legend.Position = 4
-					Case GetRadioButtonSlot2().Name
+					Case RadioButtonSlot2.Name
 						SurfacePlot.Legend.Inside = 1
 						SurfacePlot.Legend.Position = 5
-					Case GetRadioButtonSlot7().Name
+					Case RadioButtonSlot7.Name
 						SurfacePlot.Legend.Inside = 1
 						SurfacePlot.Legend.Position = 7
-					Case GetRadioButtonSlot6().Name
+					Case RadioButtonSlot6.Name
 						SurfacePlot.Legend.Inside = 1
 						SurfacePlot.Legend.Position = 12
-					Case GetRadioButtonSlot5().Name
+					Case RadioButtonSlot5.Name
 						SurfacePlot.Legend.Inside = 1
 						SurfacePlot.Legend.Position = 10
 				End Select
@@ -118,76 +118,76 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 			Dim WhichCbo As String
 			WhichCbo = CType(d, ComboBox).Name
 			Select Case WhichCbo
-				Case GetComboBoxNC().Name
-					SurfacePlot.SurfaceLineType = CType(GetComboBoxNC().SelectedIndex, SurfacePlotBuilder.SurfaceLineKind)
+				Case ComboBoxNC.Name
+					SurfacePlot.SurfaceLineType = CType(ComboBoxNC.SelectedIndex, SurfacePlotBuilder.SurfaceLineKind)
 				Case GetLegendComboBox().Name
 					SurfacePlot.ContourProjectionType = CType(GetLegendComboBox().SelectedIndex, SurfacePlotBuilder.ContourProjectionKind)
-				Case GetComboBoxControl12().Name
-					SurfacePlot.Legend.VLabColorSource = GetComboBoxControl12().SelectedIndex
-				Case GetComboBoxControl45().Name
-					SurfacePlot.Legend.VLabWidthSource = GetComboBoxControl45().SelectedIndex
+				Case ComboBoxControl12.Name
+					SurfacePlot.Legend.VLabColorSource = ComboBoxControl12.SelectedIndex
+				Case ComboBoxControl45.Name
+					SurfacePlot.Legend.VLabWidthSource = ComboBoxControl45.SelectedIndex
 					' The width panel is enabled only when the width source is not 0.
 					If SurfacePlot.Legend.VLabWidthSource = 0 Then
 						GetPanelControl39().Enabled = False
 					Else
 						GetPanelControl39().Enabled = True
 					End If
-				Case GetComboBoxControl18().Name
-					SurfacePlot.Legend.SLabColorSource = GetComboBoxControl18().SelectedIndex
-				Case GetComboBox30().Name
-					SurfacePlot.Legend.EntryDirection = GetComboBox30().SelectedIndex
-				Case GetComboBox27().Name
-					SurfacePlot.Legend.NumColumns = GetComboBox27().SelectedIndex
-				Case GetComboBox9().Name
-					SurfacePlot.Legend.GLabUseActualSymSize = GetComboBox9().SelectedIndex
-				Case GetComboBox11().Name
-					SurfacePlot.Legend.GLabSymDisplayType = GetComboBox11().SelectedIndex
-				Case GetComboBox22().Name
-					SurfacePlot.Legend.SLabUseActualSymSize = GetComboBox22().SelectedIndex
-				Case GetComboBox20().Name
-					SurfacePlot.Legend.SLabDisplayAsSquares = GetComboBox20().SelectedIndex
+				Case ComboBoxControl18.Name
+					SurfacePlot.Legend.SLabColorSource = ComboBoxControl18.SelectedIndex
+				Case ComboBox30.Name
+					SurfacePlot.Legend.EntryDirection = ComboBox30.SelectedIndex
+				Case ComboBox27.Name
+					SurfacePlot.Legend.NumColumns = ComboBox27.SelectedIndex
+				Case ComboBox9.Name
+					SurfacePlot.Legend.GLabUseActualSymSize = ComboBox9.SelectedIndex
+				Case ComboBox11.Name
+					SurfacePlot.Legend.GLabSymDisplayType = ComboBox11.SelectedIndex
+				Case ComboBox22.Name
+					SurfacePlot.Legend.SLabUseActualSymSize = ComboBox22.SelectedIndex
+				Case ComboBox20.Name
+					SurfacePlot.Legend.SLabDisplayAsSquares = ComboBox20.SelectedIndex
 				Case GetComboBoxA().Name
 					ApplyAxisScale(0)
-				Case GetComboBoxB().Name
+				Case ComboBoxB.Name
 					' Axes 3 and 2 always share log base and format, as do axes 0 and 1. Axis 4
 					' stands alone.
 					With SurfacePlot.Axis(3)
-						.LogBaseId = GetComboBoxB().SelectedIndex
+						.LogBaseId = ComboBoxB.SelectedIndex
 						SurfacePlot.Axis(2).LogBaseId = SurfacePlot.Axis(3).LogBaseId
 					End With
-				Case GetComboBoxC().Name
+				Case ComboBoxC.Name
 					With SurfacePlot.Axis(3)
-						.LogFormat = GetComboBoxC().SelectedIndex
+						.LogFormat = ComboBoxC.SelectedIndex
 						SurfacePlot.Axis(2).LogFormat = SurfacePlot.Axis(3).LogFormat
 						' A format change reapplies the axis scale. A base change alone does not.
 						ApplyAxisScale(0)
 					End With
 				Case GetComboBoxD().Name
 					ApplyAxisScale(1)
-				Case GetComboBoxE().Name
+				Case ComboBoxE.Name
 					With SurfacePlot.Axis(0)
-						.LogBaseId = GetComboBoxE().SelectedIndex
+						.LogBaseId = ComboBoxE.SelectedIndex
 						SurfacePlot.Axis(1).LogBaseId = SurfacePlot.Axis(0).LogBaseId
 					End With
-				Case GetComboBoxF().Name
+				Case ComboBoxF.Name
 					With SurfacePlot.Axis(0)
-						.LogFormat = GetComboBoxF().SelectedIndex
+						.LogFormat = ComboBoxF.SelectedIndex
 						SurfacePlot.Axis(1).LogFormat = SurfacePlot.Axis(0).LogFormat
 						ApplyAxisScale(1)
 					End With
-				Case GetComboBoxG().Name
+				Case ComboBoxG.Name
 					ApplyAxisScale(2)
-				Case GetComboBoxH().Name
+				Case ComboBoxH.Name
 					With SurfacePlot.Axis(4)
-						.LogBaseId = GetComboBoxH().SelectedIndex
+						.LogBaseId = ComboBoxH.SelectedIndex
 					End With
-				Case GetComboBoxI().Name
+				Case ComboBoxI.Name
 					With SurfacePlot.Axis(4)
-						.LogFormat = GetComboBoxI().SelectedIndex
+						.LogFormat = ComboBoxI.SelectedIndex
 						ApplyAxisScale(2)
 					End With
-				Case GetComboBox42().Name
-					SurfacePlot.LightingScheme = CType(GetComboBox42().SelectedIndex, ChartBuilder.LightingSchemeKind)
+				Case ComboBox42.Name
+					SurfacePlot.LightingScheme = CType(ComboBox42.SelectedIndex, ChartBuilder.LightingSchemeKind)
 			End Select
 			RefreshPlot(False)
 		End If

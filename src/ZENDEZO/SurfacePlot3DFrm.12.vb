@@ -28,51 +28,51 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
                 ' chart line, then stores the button back through its setter.
                 LineControl = GetSplitButton()
                 Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.SurfaceLine)
-                Call SetSplitButton(LineControl)
+                SplitButton = LineControl
 
             ElseIf S = GetSplit02().Name Then
                 LineControl = GetSplit02()
                 Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.PlotData.BackgroundFrame)
-                Call SetSplit02(LineControl)
+                Split02 = LineControl
 
             ElseIf S = GetSplitButton1().Name Then
                 LineControl = GetSplitButton1()
                 Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.Axis(0).Line)
-                Call SetSplitButton1(LineControl)
+                SplitButton1 = LineControl
 
             ElseIf S = GetSplitButton7().Name Then
                 LineControl = GetSplitButton7()
                 Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.Axis(1).Line)
-                Call SetSplitButton7(LineControl)
+                SplitButton7 = LineControl
 
             ElseIf S = GetSplitButton8().Name Then
                 LineControl = GetSplitButton8()
                 ' The axis-to-button mapping is not sequential: this button drives Axis(3), and
                 ' SplitButton22 drives Axis(2).
                 Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.Axis(3).Line)
-                Call SetSplitButton8(LineControl)
+                SplitButton8 = LineControl
 
             ElseIf S = GetSplitButton22().Name Then
                 LineControl = GetSplitButton22()
                 Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.Axis(2).Line)
-                Call SetSplitButton22(LineControl)
+                SplitButton22 = LineControl
 
             ElseIf S = GetAxis5LineButton().Name Then
                 LineControl = GetAxis5LineButton()
                 Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.Axis(4).Line)
-                Call SetAxis5LineButton(LineControl)
+                Axis5LineButton = LineControl
 
             ElseIf S = GetSplitButton13().Name Then
                 LineControl = GetSplitButton13()
                 Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.Legend.Frame)
-                Call SetSplitButton13(LineControl)
+                SplitButton13 = LineControl
 
             ElseIf S = GetSplitButton4().Name Then
                 LineControl = GetSplitButton4()
                 ' Axis(1)'s major grid is copied from Axis(0) after this call, so it receives the
                 ' newly chosen style.
                 Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.Axis(0).GridMajor.Line)
-                Call SetSplitButton4(LineControl)
+                SplitButton4 = LineControl
 
                 'Now set Axis 2 line
                 SurfacePlot.Axis(1).GridMajor.Line = CType(SurfacePlot.Axis(0).GridMajor.Line.Clone, Reporting.LegendStructures.LineGroupsStructure)
@@ -80,7 +80,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
             ElseIf S = GetSplitButton3().Name Then
                 LineControl = GetSplitButton3()
                 Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.Axis(0).GridMinor.Line)
-                Call SetSplitButton3(LineControl)
+                SplitButton3 = LineControl
 
                 'Now set Axis 2 line
                 SurfacePlot.Axis(1).GridMinor.Line = CType(SurfacePlot.Axis(0).GridMinor.Line.Clone, Reporting.LegendStructures.LineGroupsStructure)
@@ -90,7 +90,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
                 ' Axis(3)'s major grid is copied from Axis(2) after this call, so the copy
                 ' reflects the new selection.
                 Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.Axis(2).GridMajor.Line)
-                Call SetSplitButton6(LineControl)
+                SplitButton6 = LineControl
 
                 'Now set Axis 4 line
                 SurfacePlot.Axis(3).GridMajor.Line = CType(SurfacePlot.Axis(2).GridMajor.Line.Clone, Reporting.LegendStructures.LineGroupsStructure)
@@ -98,57 +98,57 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
             ElseIf S = GetSplitButton5().Name Then
                 LineControl = GetSplitButton5()
                 Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.Axis(2).GridMinor.Line)
-                Call SetSplitButton5(LineControl)
+                SplitButton5 = LineControl
 
                 'Now set Axis 4 line
                 SurfacePlot.Axis(3).GridMinor.Line = CType(SurfacePlot.Axis(2).GridMinor.Line.Clone, Reporting.LegendStructures.LineGroupsStructure)
 
-            ElseIf S = GetAxis5MajorLineButton().Name Then
-                LineControl = GetAxis5MajorLineButton()
+            ElseIf S = Axis5MajorLineButton.Name Then
+                LineControl = Axis5MajorLineButton
                 ' Axis(4) gridlines have no paired axis and are not copied anywhere.
                 Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.Axis(4).GridMajor.Line)
-                Call SetAxis5MajorLineButton(LineControl)
+                Axis5MajorLineButton = LineControl
 
-            ElseIf S = GetAxis5MinorLineButton().Name Then
-                LineControl = GetAxis5MinorLineButton()
+            ElseIf S = Axis5MinorLineButton.Name Then
+                LineControl = Axis5MinorLineButton
                 Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.Axis(4).GridMinor.Line)
-                Call SetAxis5MinorLineButton(LineControl)
+                Axis5MinorLineButton = LineControl
 
 
             ElseIf S = GetSplitButton08().Name Then
                 LineControl = GetSplitButton08()
                 ' The six wall frames, Wall(0) to Wall(5), each have their own button.
                 Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.Wall(0).Frame)
-                Call SetSplitButton08(LineControl)
+                SplitButton08 = LineControl
 
 
             ElseIf S = GetSplitButton06().Name Then
                 LineControl = GetSplitButton06()
                 Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.Wall(1).Frame)
-                Call SetSplitButton06(LineControl)
+                SplitButton06 = LineControl
 
 
             ElseIf S = GetSplitButton04().Name Then
                 LineControl = GetSplitButton04()
                 Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.Wall(2).Frame)
-                Call SetSplitButton04(LineControl)
+                SplitButton04 = LineControl
 
             ElseIf S = GetSplitButton02().Name Then
                 LineControl = GetSplitButton02()
                 Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.Wall(3).Frame)
-                Call SetSplitButton02(LineControl)
+                SplitButton02 = LineControl
 
 
             ElseIf S = GetSplitButton10().Name Then
                 LineControl = GetSplitButton10()
                 Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.Wall(4).Frame)
-                Call SetSplitButton10(LineControl)
+                SplitButton10 = LineControl
 
 
             ElseIf S = GetSplitButton12().Name Then
                 LineControl = GetSplitButton12()
                 Call Reporting.PlotRenderer3.DrawStyledLinePreview(SelectedIndex, LineControl, SurfacePlot.Wall(5).Frame)
-                Call SetSplitButton12(LineControl)
+                SplitButton12 = LineControl
 
 
             End If

@@ -21,40 +21,40 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 			CurrentItemId = 50
 			styleButton = GetSplitButton()
 			AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(495790), styleButton, SurfacePlot.SurfaceLine, FormType)
-			SetSplitButton(DirectCast(styleButton, SplitButton))
+			SplitButton = DirectCast(styleButton, SplitButton)
 		ElseIf name = GetSplitButton1().Name Then
 			CurrentItemId = 301
 			styleButton = GetSplitButton1()
 			AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(348460), styleButton, SurfacePlot.Axis(0).Line, SurfacePlot.Axis(0).LineAddEnds, FormType)
-			SetSplitButton1(DirectCast(styleButton, SplitButton))
+			SplitButton1 = DirectCast(styleButton, SplitButton)
 		ElseIf name = GetSplitButton7().Name Then
 			CurrentItemId = 302
 			styleButton = GetSplitButton7()
 			AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(348509), styleButton, SurfacePlot.Axis(1).Line, SurfacePlot.Axis(1).LineAddEnds, FormType)
-			SetSplitButton7(DirectCast(styleButton, SplitButton))
+			SplitButton7 = DirectCast(styleButton, SplitButton)
 		ElseIf name = GetSplitButton8().Name Then
 			CurrentItemId = 303
 			styleButton = GetSplitButton8()
 			' SplitButton8 edits Axis(3) and SplitButton22 edits Axis(2), so axis indexes don't
 			' follow button order.
 			AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(348556), styleButton, SurfacePlot.Axis(3).Line, SurfacePlot.Axis(3).LineAddEnds, FormType)
-			SetSplitButton8(DirectCast(styleButton, SplitButton))
+			SplitButton8 = DirectCast(styleButton, SplitButton)
 		ElseIf name = GetSplitButton22().Name Then
 			CurrentItemId = 304
 			styleButton = GetSplitButton22()
 			AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(348603), styleButton, SurfacePlot.Axis(2).Line, SurfacePlot.Axis(2).LineAddEnds, FormType)
-			SetSplitButton22(DirectCast(styleButton, SplitButton))
+			SplitButton22 = DirectCast(styleButton, SplitButton)
 		ElseIf name = GetAxis5LineButton().Name Then
 			CurrentItemId = 309
 			styleButton = GetAxis5LineButton()
 			AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(348652), styleButton, SurfacePlot.Axis(4).Line, SurfacePlot.Axis(4).LineAddEnds, FormType)
-			SetAxis5LineButton(DirectCast(styleButton, SplitButton))
+			Axis5LineButton = DirectCast(styleButton, SplitButton)
 		ElseIf name = GetSplitButton4().Name Then
 			'Major
 			CurrentItemId = 305
 			styleButton = GetSplitButton4()
 			AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(348701), styleButton, SurfacePlot.Axis(0).GridMajor.Line, SurfacePlot.Axis(0).GridMajor.LineAddEnds, FormType)
-			SetSplitButton4(DirectCast(styleButton, SplitButton))
+			SplitButton4 = DirectCast(styleButton, SplitButton)
 			' The major grid of Axis(1) has no button of its own and always takes a clone of
 			' Axis(0)'s line after the dialog. Cloning keeps the two axes from sharing one object,
 			' so a later edit to one leaves the other alone. Only Line is copied, not LineAddEnds.
@@ -64,7 +64,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 			CurrentItemId = 306
 			styleButton = GetSplitButton3()
 			AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(348768), styleButton, SurfacePlot.Axis(0).GridMinor.Line, SurfacePlot.Axis(0).GridMinor.LineAddEnds, FormType)
-			SetSplitButton3(DirectCast(styleButton, SplitButton))
+			SplitButton3 = DirectCast(styleButton, SplitButton)
 			' Axis(1) minor grid follows Axis(0) the same way, as a separate clone.
 			SurfacePlot.Axis(1).GridMinor.Line = CType(SurfacePlot.Axis(0).GridMinor.Line.Clone(), LegendStructures.LineGroupsStructure)
 		ElseIf name = GetSplitButton6().Name Then
@@ -72,7 +72,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 			CurrentItemId = 307
 			styleButton = GetSplitButton6()
 			AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(348835), styleButton, SurfacePlot.Axis(2).GridMajor.Line, SurfacePlot.Axis(2).GridMajor.LineAddEnds, FormType)
-			SetSplitButton6(DirectCast(styleButton, SplitButton))
+			SplitButton6 = DirectCast(styleButton, SplitButton)
 			' Axis(3) major grid mirrors Axis(2), so one button styles both axes of that pair.
 			SurfacePlot.Axis(3).GridMajor.Line = CType(SurfacePlot.Axis(2).GridMajor.Line.Clone(), LegendStructures.LineGroupsStructure)
 		ElseIf name = GetSplitButton5().Name Then
@@ -80,22 +80,22 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 			CurrentItemId = 308
 			styleButton = GetSplitButton5()
 			AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(348902), styleButton, SurfacePlot.Axis(2).GridMinor.Line, SurfacePlot.Axis(2).GridMinor.LineAddEnds, FormType)
-			SetSplitButton5(DirectCast(styleButton, SplitButton))
+			SplitButton5 = DirectCast(styleButton, SplitButton)
 			' Axis(3) minor grid mirrors Axis(2) by clone, like the major grid above.
 			SurfacePlot.Axis(3).GridMinor.Line = CType(SurfacePlot.Axis(2).GridMinor.Line.Clone(), LegendStructures.LineGroupsStructure)
-		ElseIf name = GetAxis5GridMajorButton().Name Then
+		ElseIf name = Axis5GridMajorButton.Name Then
 			'Major
 			CurrentItemId = 310
-			styleButton = GetAxis5GridMajorButton()
+			styleButton = Axis5GridMajorButton
 			' Axis(4) has its own grid buttons, and nothing is copied from or to it.
 			AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(348969), styleButton, SurfacePlot.Axis(4).GridMajor.Line, SurfacePlot.Axis(4).GridMajor.LineAddEnds, FormType)
-			SetAxis5GridMajorButton(DirectCast(styleButton, SplitButton))
-		ElseIf name = GetAxis5GridMinorButton().Name Then
+			Axis5GridMajorButton = DirectCast(styleButton, SplitButton)
+		ElseIf name = Axis5GridMinorButton.Name Then
 			'Minor
 			CurrentItemId = 311
-			styleButton = GetAxis5GridMinorButton()
+			styleButton = Axis5GridMinorButton
 			AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(349036), styleButton, SurfacePlot.Axis(4).GridMinor.Line, SurfacePlot.Axis(4).GridMinor.LineAddEnds, FormType)
-			SetAxis5GridMinorButton(DirectCast(styleButton, SplitButton))
+			Axis5GridMinorButton = DirectCast(styleButton, SplitButton)
 		ElseIf name = GetSplit02().Name Then
 			'Background frame
 			CurrentItemId = 329
@@ -103,45 +103,45 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 			' Only the background frame passes 1 as the first argument. Every other element passes
 			' 0.
 			AxisHelper.ShowLineStyle3DDialog(1, StringTable.ReadString(55907), styleButton, SurfacePlot.PlotData.BackgroundFrame, SurfacePlot.PlotData.BackgroundFrameAddEnds, FormType)
-			SetSplit02(DirectCast(styleButton, SplitButton))
+			Split02 = DirectCast(styleButton, SplitButton)
 		ElseIf name = GetSplitButton13().Name Then
 			'Legends
 			CurrentItemId = 319
 			styleButton = GetSplitButton13()
 			AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(55964), styleButton, SurfacePlot.Legend.Frame, SurfacePlot.Legend.FrameAddEnds, FormType)
-			SetSplitButton12(DirectCast(styleButton, SplitButton))
+			SplitButton13 = DirectCast(styleButton, SplitButton)
 		ElseIf name = GetSplitButton08().Name Then
 			'Walls
 			CurrentItemId = 350
 			styleButton = GetSplitButton08()
 			' Wall borders pass no AddEnds value, unlike the axis, grid, frame and legend entries.
 			AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(79018), styleButton, SurfacePlot.Wall(0).Border, FormType)
-			SetSplitButton08(DirectCast(styleButton, SplitButton))
+			SplitButton08 = DirectCast(styleButton, SplitButton)
 		ElseIf name = GetSplitButton06().Name Then
 			CurrentItemId = 351
 			styleButton = GetSplitButton06()
 			AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(79075), styleButton, SurfacePlot.Wall(1).Border, FormType)
-			SetSplitButton06(DirectCast(styleButton, SplitButton))
+			SplitButton06 = DirectCast(styleButton, SplitButton)
 		ElseIf name = GetSplitButton04().Name Then
 			CurrentItemId = 352
 			styleButton = GetSplitButton04()
 			AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(79134), styleButton, SurfacePlot.Wall(2).Border, FormType)
-			SetSplitButton04(DirectCast(styleButton, SplitButton))
+			SplitButton04 = DirectCast(styleButton, SplitButton)
 		ElseIf name = GetSplitButton02().Name Then
 			CurrentItemId = 353
 			styleButton = GetSplitButton02()
 			AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(79183), styleButton, SurfacePlot.Wall(3).Border, FormType)
-			SetSplitButton02(DirectCast(styleButton, SplitButton))
+			SplitButton02 = DirectCast(styleButton, SplitButton)
 		ElseIf name = GetSplitButton10().Name Then
 			CurrentItemId = 354
 			styleButton = GetSplitButton10()
 			AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(79236), styleButton, SurfacePlot.Wall(4).Border, FormType)
-			SetSplitButton10(DirectCast(styleButton, SplitButton))
+			SplitButton10 = DirectCast(styleButton, SplitButton)
 		ElseIf name = GetSplitButton12().Name Then
 			CurrentItemId = 355
 			styleButton = GetSplitButton12()
 			AxisHelper.ShowLineStyle3DDialog(0, StringTable.ReadString(79295), styleButton, SurfacePlot.Wall(5).Border, FormType)
-			SetSplitButton13(DirectCast(styleButton, SplitButton))
+			SplitButton12 = DirectCast(styleButton, SplitButton)
 		End If
 
 		' Runs after every click, even when the name matches no branch, so the plot redraws

@@ -44,39 +44,39 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
                     GetPanelControl23().Enabled = True
                 End If
                 If .CustomFont = 0 Then
-                    GetCheckBoxControl36().Checked = False
+                    CheckBoxControl36.Checked = False
                 Else
-                    GetCheckBoxControl36().Checked = True
+                    CheckBoxControl36.Checked = True
                 End If
                 If .CustomLayout = 0 Then
-                    GetCheckBoxControl35().Checked = False
+                    CheckBoxControl35.Checked = False
                 Else
-                    GetCheckBoxControl35().Checked = True
+                    CheckBoxControl35.Checked = True
                 End If
                 If .CustomTitle = 0 Then
-                    GetCheckBox53().Checked = False
+                    CheckBox53.Checked = False
                 Else
-                    GetCheckBox53().Checked = True
+                    CheckBox53.Checked = True
                 End If
                 If .CustomWidth = 0 Then
-                    GetCheckBoxControl34().Checked = False
+                    CheckBoxControl34.Checked = False
                 Else
-                    GetCheckBoxControl34().Checked = True
+                    CheckBoxControl34.Checked = True
                 End If
                 If .CustomLength = 0 Then
-                    GetCheckBoxControl33().Checked = False
+                    CheckBoxControl33.Checked = False
                 Else
-                    GetCheckBoxControl33().Checked = True
+                    CheckBoxControl33.Checked = True
                 End If
                 If .NewColumn = 0 Then
-                    GetCheckBox13().Checked = False
+                    CheckBox13.Checked = False
                 Else
-                    GetCheckBox13().Checked = True
+                    CheckBox13.Checked = True
                 End If
                 If .ShowVertSpace = 0 Then
-                    GetCheckBox40().Checked = False
+                    CheckBox40.Checked = False
                 Else
-                    GetCheckBox40().Checked = True
+                    CheckBox40.Checked = True
                 End If
 
                 GetTextBox4().Text = .TxT.Text
@@ -109,24 +109,24 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
                     GetPanelControl48().Enabled = True
                 End If
                 If .CustomFont = 0 Then
-                    GetCheckBoxControl55().Checked = False
+                    CheckBoxControl55.Checked = False
                 Else
-                    GetCheckBoxControl55().Checked = True
+                    CheckBoxControl55.Checked = True
                 End If
                 If .CustomLayout = 0 Then
-                    GetCheckBoxControl54().Checked = False
+                    CheckBoxControl54.Checked = False
                 Else
-                    GetCheckBoxControl54().Checked = True
+                    CheckBoxControl54.Checked = True
                 End If
                 If .CustomTitle = 0 Then
-                    GetCheckBoxA().Checked = False
+                    CheckBoxA.Checked = False
                 Else
-                    GetCheckBoxA().Checked = True
+                    CheckBoxA.Checked = True
                 End If
                 If .CustomSize = 0 Then
-                    GetCheckBox19().Checked = False
+                    CheckBox19.Checked = False
                 Else
-                    GetCheckBox19().Checked = True
+                    CheckBox19.Checked = True
                 End If
 
                 GetTextBox5().Text = .TxT.Text
@@ -140,14 +140,14 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
                     GetSpinBox17().Value = .SymbolSize
                 End If
                 If .NewColumn = 0 Then
-                    GetCheckBox142().Checked = False
+                    CheckBox142.Checked = False
                 Else
-                    GetCheckBox142().Checked = True
+                    CheckBox142.Checked = True
                 End If
                 If .ShowVertSpace = 0 Then
-                    GetCheckBox43().Checked = False
+                    CheckBox43.Checked = False
                 Else
-                    GetCheckBox43().Checked = True
+                    CheckBox43.Checked = True
                 End If
 
                 GetSpinBox42().Value = .VerticalSpace
@@ -175,7 +175,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
             GetTextBoxSlot8().Text = .LocationY
 
             ' The preview image shows the symbol's Group.
-            PlotFormFactory.DrawSymbolImage(3, SurfacePlot.ExtraSymbols.Group(symbolIndex), GetSplitButtonSlot2().Image)
+            PlotFormFactory.DrawSymbolImage(3, SurfacePlot.ExtraSymbols.Group(symbolIndex), SplitButtonSlot2.Image)
         End With
 
     End Sub
@@ -192,14 +192,14 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
                 ' The sender is matched by control name; a name matching none of the three keeps
                 ' the current mode but still redraws.
                 Select Case s
-                    Case GetRadio04().Name
+                    Case Radio04.Name
                         ' The NC spin box is enabled only in None mode.
                         GetSpinBoxNC().Enabled = True
                         SurfacePlot.SurfaceZonesType = SurfacePlotBuilder.SurfaceZonesKind.None
-                    Case GetRadio03().Name
+                    Case Radio03.Name
                         GetSpinBoxNC().Enabled = False
                         SurfacePlot.SurfaceZonesType = SurfacePlotBuilder.SurfaceZonesKind.Flat
-                    Case GetRadio05().Name
+                    Case Radio05.Name
                         GetSpinBoxNC().Enabled = False
                         SurfacePlot.SurfaceZonesType = SurfacePlotBuilder.SurfaceZonesKind.Stepped
                 End Select

@@ -25,43 +25,43 @@ Partial Class SurfacePlot3DFrm
          AddHandler GetCheckedListBox47().ItemCheck, AddressOf LegendItemChecked
          AddHandler GetCheckedListBox48().ItemCheck, AddressOf LegendItemChecked
          ' Six buttons share one click handler, which can tell them apart only by sender.
-         AddHandler GetButtonSlot1().Click, AddressOf OnListButtonClick
-         AddHandler GetButton023().Click, AddressOf OnListButtonClick
-         AddHandler GetButtonSlot4().Click, AddressOf OnListButtonClick
-         AddHandler GetButton032().Click, AddressOf OnListButtonClick
-         AddHandler GetButtonSlot2().Click, AddressOf OnListButtonClick
-         AddHandler GetButton043().Click, AddressOf OnListButtonClick
+         AddHandler ButtonSlot1.Click, AddressOf OnListButtonClick
+         AddHandler Button023.Click, AddressOf OnListButtonClick
+         AddHandler ButtonSlot4.Click, AddressOf OnListButtonClick
+         AddHandler Button032.Click, AddressOf OnListButtonClick
+         AddHandler ButtonSlot2.Click, AddressOf OnListButtonClick
+         AddHandler Button043.Click, AddressOf OnListButtonClick
          ' These radios get their handler before SurfacePlot sets them further down, so checking a
          ' radio during load already runs OnSurfaceZoneChanged. RadioButton raises CheckedChanged
          ' for the button that loses its check as well as for the one that gains it, so one switch
          ' calls the handler twice.
-         AddHandler GetRadio05().CheckedChanged, AddressOf OnSurfaceZoneChanged
-         AddHandler GetRadio03().CheckedChanged, AddressOf OnSurfaceZoneChanged
-         AddHandler GetRadio04().CheckedChanged, AddressOf OnSurfaceZoneChanged
+         AddHandler Radio05.CheckedChanged, AddressOf OnSurfaceZoneChanged
+         AddHandler Radio03.CheckedChanged, AddressOf OnSurfaceZoneChanged
+         AddHandler Radio04.CheckedChanged, AddressOf OnSurfaceZoneChanged
       End If
 
       ' The companion is declared as Control and cast back with CType, so it must really be a
       ' PanelNC, and the check box a CheckBoxNC. Any other type makes CType throw
       ' InvalidCastException during load.
-      Dim chk As CheckBox = GetCheckBox022()
-      Dim ctl As Control = GetPanel063()
+      Dim chk As CheckBox = CheckBox022
+      Dim ctl As Control = Panel063
       ' The three-argument form takes a companion control along with the flag. The two-argument
       ' form used for some options below has no companion.
       SyncCheckBoxState(chk, ctl, SurfacePlot.ShowGradientFill)
-      SetPanel06(CType(ctl, PanelNC))
-      SetCheckBox024(CType(chk, CheckBoxNC))
-      Dim split As SplitButton = GetSplit01()
+      Panel063 = CType(ctl, PanelNC)
+      CheckBox022 = CType(chk, CheckBoxNC)
+      Dim split As SplitButton = Split01
       InitGradientSplitButton(split, SurfacePlot.GradientFill)
-      SetSplit012(split)
-      Dim spin As SpinBoxNC = GetSpinBox09()
+      Split01 = split
+      Dim spin As SpinBoxNC = SpinBox09
       SetSpinBoxValue(spin, SurfacePlot.GradientTransparency)
-      SetSpinBox09(spin)
-      chk = GetCheckBox03()
+      SpinBox09 = spin
+      chk = CheckBox03
       SyncCheckBoxState(chk, SurfacePlot.SmoothGradient)
-      SetCheckBox034(CType(chk, CheckBoxNC))
-      chk = GetCheckBox042()
+      CheckBox03 = CType(chk, CheckBoxNC)
+      chk = CheckBox042
       SyncCheckBoxState(chk, SurfacePlot.SmoothShading)
-      SetSurfaceCheckBox(CType(chk, CheckBoxNC))
+      CheckBox042 = CType(chk, CheckBoxNC)
 
       ' Only None leaves the zone count spin box editable; Flat and Stepped disable it. A value
       ' outside these three cases checks no radio and leaves the spin box's Enabled state as it
@@ -69,228 +69,228 @@ Partial Class SurfacePlot3DFrm
       Select Case SurfacePlot.SurfaceZonesType
          Case SurfacePlotBuilder.SurfaceZonesKind.None
             GetSpinBoxNC().Enabled = True
-            GetRadio04().Checked = True
+            Radio04.Checked = True
          Case SurfacePlotBuilder.SurfaceZonesKind.Flat
             GetSpinBoxNC().Enabled = False
-            GetRadio03().Checked = True
+            Radio03.Checked = True
          Case SurfacePlotBuilder.SurfaceZonesKind.Stepped
             GetSpinBoxNC().Enabled = False
-            GetRadio05().Checked = True
+            Radio05.Checked = True
       End Select
       ' The zone count is loaded after the radios, so it is filled even when the spin box has just
       ' been disabled.
       spin = GetSpinBoxNC()
       SetSpinBoxValue(spin, SurfacePlot.NumZones)
-      SetSpinBoxNC(spin)
+      SpinBoxNC = spin
 
-      chk = GetOverlayCheckBox()
-      ctl = GetPlotPanel2()
+      chk = OverlayCheckBox
+      ctl = PlotPanel2
       SyncCheckBoxState(chk, ctl, SurfacePlot.ShowSurfaceLines)
-      SetPlotPanel(CType(ctl, PanelNC))
-      SetOverlayCheckBox(CType(chk, CheckBoxNC))
-      Dim combo As ComboBoxNC = GetComboBoxNC()
+      PlotPanel2 = CType(ctl, PanelNC)
+      OverlayCheckBox = CType(chk, CheckBoxNC)
+      Dim combo As ComboBoxNC = ComboBoxNC
       ' The combo index is the enum's numeric value, so the enum order and the item list read from
       ' the string table must stay aligned. Reordering either one shifts the selection to a
       ' different item.
       SetComboSelectedIndex(combo, StringTable.ReadString(495829), CInt(SurfacePlot.SurfaceLineType))
-      SetPlotComboBox(combo)
+      ComboBoxNC = combo
       split = GetSplitButton()
       InitLineGroupsSplitButton(split, SurfacePlot.SurfaceLine)
-      SetSplitButton(split)
-      chk = GetSurfaceCheckBox()
+      SplitButton = split
+      chk = SurfaceCheckBox
       SyncCheckBoxState(chk, SurfacePlot.SurfaceLineColorFromGradient)
-      SetSurfaceCheckBox2(CType(chk, CheckBoxNC))
+      SurfaceCheckBox = CType(chk, CheckBoxNC)
 
-      chk = GetLabelCheckBox()
-      ctl = GetOptionsSplitButton()
+      chk = LabelCheckBox
+      ctl = OptionsSplitButton
       SyncCheckBoxState(chk, ctl, SurfacePlot.DataSymbols.ShowSymbols)
       ' The symbols check box and the symbol editor are the same split button. It is stored here
       ' after the state sync and fetched again on the next line, so the group 1 symbol settings go
       ' into that same control.
-      SetOptionsSplitButton(CType(ctl, SplitButton))
-      SetLabelCheckBox(CType(chk, CheckBoxNC))
-      split = GetOptionsSplitButton()
+      OptionsSplitButton = CType(ctl, SplitButton)
+      LabelCheckBox = CType(chk, CheckBoxNC)
+      split = OptionsSplitButton
       InitSymbolSplitButton(split, SurfacePlot.DataSymbols.Group(1))
-      SetOptionsSplitButton(split)
+      OptionsSplitButton = split
 
-      chk = GetGridCheckBox()
+      chk = GridCheckBox
       ctl = GetLegendComboBox()
       ' The contour projection flag is paired with GetLegendComboBox. That same combo is then
       ' filled with ContourProjectionType.
       SyncCheckBoxState(chk, ctl, SurfacePlot.ShowContourProjection)
-      SetLegendComboBox(CType(ctl, ComboBoxNC))
-      SetGridCheckBox2(CType(chk, CheckBoxNC))
+      LegendComboBox = CType(ctl, ComboBoxNC)
+      GridCheckBox = CType(chk, CheckBoxNC)
       combo = GetLegendComboBox()
       SetComboSelectedIndex(combo, StringTable.ReadString(495914), CInt(SurfacePlot.ContourProjectionType))
-      SetLegendComboBox(combo)
-      spin = GetSpinBox10()
+      LegendComboBox = combo
+      spin = SpinBox10
       SetSpinBoxValue(spin, SurfacePlot.GradientResolution)
-      SetSpinBox10(spin)
+      SpinBox10 = spin
 
       Dim obsPerGridItems As String = StringTable.ReadString(138465)
       Dim smoothFactorItems As String = StringTable.ReadString(117720)
-      combo = GetCombo02()
+      combo = Combo02
       SetComboText(combo, obsPerGridItems, CStr(SurfacePlot.ObsPerGridPt))
-      SetCombo02(combo)
-      combo = GetCombo01()
+      Combo02 = combo
+      combo = Combo01
       SetComboText(combo, smoothFactorItems, CStr(SurfacePlot.SmoothFactor))
-      SetCombo01(combo)
+      Combo01 = combo
 
-      chk = GetCheckBox043()
-      ctl = GetPanelNc5()
+      chk = CheckBox043
+      ctl = PanelNC5
       ' Titles are loaded from index 3 before index 2, and each combo gets its own item list from
       ' the string table.
       SyncCheckBoxState(chk, ctl, SurfacePlot.Labs.Title1(3).Active)
-      SetPanelNc5(CType(ctl, PanelNC))
-      SetCheckBox042(CType(chk, CheckBoxNC))
+      PanelNC5 = CType(ctl, PanelNC)
+      CheckBox043 = CType(chk, CheckBoxNC)
       Dim titleItems1 As String = StringTable.ReadString(495993)
       Dim titleItems2 As String = StringTable.ReadString(496333)
       Dim titleItems3 As String = StringTable.ReadString(496394)
       Dim titleItems4 As String = StringTable.ReadString(349969)
-      combo = GetComboBox06()
+      combo = ComboBox06
       SetComboText(combo, titleItems1, SurfacePlot.Labs.Title1(3).Text)
-      SetComboBox062(combo)
-      chk = GetCheckBox052()
-      ctl = GetPanelNc4()
+      ComboBox06 = combo
+      chk = CheckBox052
+      ctl = panelNC4
       SyncCheckBoxState(chk, ctl, SurfacePlot.Labs.Title2(3).Active)
-      SetPanelNc4(CType(ctl, PanelNC))
-      SetCheckBox05(CType(chk, CheckBoxNC))
-      combo = GetComboBox052()
+      panelNC4 = CType(ctl, PanelNC)
+      CheckBox052 = CType(chk, CheckBoxNC)
+      combo = ComboBox052
       SetComboText(combo, titleItems2, SurfacePlot.Labs.Title2(3).Text)
-      SetComboBox05(combo)
-      chk = GetCheckBox07()
-      ctl = GetPanelNc3()
+      ComboBox052 = combo
+      chk = CheckBox07
+      ctl = PanelNC3
       SyncCheckBoxState(chk, ctl, SurfacePlot.Labs.Title1(2).Active)
-      SetPanelNc3(CType(ctl, PanelNC))
-      SetCheckBox07(CType(chk, CheckBoxNC))
-      combo = GetComboBox042()
+      PanelNC3 = CType(ctl, PanelNC)
+      CheckBox07 = CType(chk, CheckBoxNC)
+      combo = ComboBox042
       SetComboText(combo, titleItems3, SurfacePlot.Labs.Title1(2).Text)
-      SetComboBox042(combo)
-      chk = GetCheckBox06()
-      ctl = GetPanelNc2()
+      ComboBox042 = combo
+      chk = CheckBox06
+      ctl = PanelNC2
       SyncCheckBoxState(chk, ctl, SurfacePlot.Labs.Title2(2).Active)
-      SetPanelNc2(CType(ctl, PanelNC))
-      SetCheckBox06(CType(chk, CheckBoxNC))
-      combo = GetComboBox032()
+      PanelNC2 = CType(ctl, PanelNC)
+      CheckBox06 = CType(chk, CheckBoxNC)
+      combo = ComboBox032
       SetComboText(combo, titleItems4, SurfacePlot.Labs.Title2(2).Text)
-      SetComboBox032(combo)
+      ComboBox032 = combo
 
-      Dim btn As Button = GetButton03()
+      Dim btn As Button = Button03
       WireButtonClick(btn)
-      SetButton03(CType(btn, ButtonNC))
-      btn = GetButton05()
+      Button03 = CType(btn, ButtonNC)
+      btn = Button05
       WireButtonClick(btn)
-      SetButton052(CType(btn, ButtonNC))
-      btn = GetButton062()
+      Button05 = CType(btn, ButtonNC)
+      btn = Button062
       WireButtonClick(btn)
-      SetButton06(CType(btn, ButtonNC))
-      btn = GetButton04()
+      Button062 = CType(btn, ButtonNC)
+      btn = Button04
       WireButtonClick(btn)
-      SetButton042(CType(btn, ButtonNC))
-      btn = GetButton4()
+      Button04 = CType(btn, ButtonNC)
+      btn = Button4
       WireButtonClick(btn)
-      SetButton4(CType(btn, ButtonNC))
-      btn = GetButton6()
+      Button4 = CType(btn, ButtonNC)
+      btn = Button6
       WireButtonClick(btn)
-      SetButton6(CType(btn, ButtonNC))
-      btn = GetButton5()
+      Button6 = CType(btn, ButtonNC)
+      btn = Button5
       WireButtonClick(btn)
-      SetButton5(CType(btn, ButtonNC))
-      btn = GetButton3()
+      Button5 = CType(btn, ButtonNC)
+      btn = Button3
       WireButtonClick(btn)
-      SetButton3(CType(btn, ButtonNC))
+      Button3 = CType(btn, ButtonNC)
 
-      chk = GetCheckBox14()
-      ctl = GetPanel014()
+      chk = CheckBox14
+      ctl = Panel014
       SyncCheckBoxState(chk, ctl, SurfacePlot.Axis(0).Label.Active)
-      SetPanel015(CType(ctl, PanelNC))
-      SetCheckBox142(CType(chk, CheckBoxNC))
-      chk = GetCheckBox132()
-      ctl = GetPanel5()
+      Panel014 = CType(ctl, PanelNC)
+      CheckBox14 = CType(chk, CheckBoxNC)
+      chk = CheckBox132
+      ctl = Panel5
       SyncCheckBoxState(chk, ctl, SurfacePlot.Axis(1).Label.Active)
-      SetPanel5(CType(ctl, PanelNC))
-      SetCheckBox132(CType(chk, CheckBoxNC))
-      chk = GetCheckBox7()
-      ctl = GetPanel3()
+      Panel5 = CType(ctl, PanelNC)
+      CheckBox132 = CType(chk, CheckBoxNC)
+      chk = CheckBox7
+      ctl = Panel3
       SyncCheckBoxState(chk, ctl, SurfacePlot.Axis(3).Label.Active)
-      SetPanel3(CType(ctl, PanelNC))
-      SetCheckBox7(CType(chk, CheckBoxNC))
-      chk = GetCheckBox12()
-      ctl = GetPanel4()
+      Panel3 = CType(ctl, PanelNC)
+      CheckBox7 = CType(chk, CheckBoxNC)
+      chk = CheckBox12
+      ctl = Panel4
       SyncCheckBoxState(chk, ctl, SurfacePlot.Axis(2).Label.Active)
-      SetPanel4(CType(ctl, PanelNC))
-      SetCheckBox12(CType(chk, CheckBoxNC))
-      chk = GetAxis4LabelCheckBox()
-      ctl = GetAxis4LabelPanel()
+      Panel4 = CType(ctl, PanelNC)
+      CheckBox12 = CType(chk, CheckBoxNC)
+      chk = Axis4LabelCheckBox
+      ctl = Axis4LabelPanel
       SyncCheckBoxState(chk, ctl, SurfacePlot.Axis(4).Label.Active)
-      SetAxis4LabelPanel(CType(ctl, PanelNC))
-      SetAxis4LabelCheckBox(CType(chk, CheckBoxNC))
-      combo = GetComboBox07()
+      Axis4LabelPanel = CType(ctl, PanelNC)
+      Axis4LabelCheckBox = CType(chk, CheckBoxNC)
+      combo = ComboBox07
       ' Axes 0 and 1 share the _textC item list, axes 2 and 3 share _textB, and axis 4 uses
       ' _textD.
       SetComboText(combo, _textC, SurfacePlot.Axis(0).Label.Text)
-      SetComboBox072(combo)
-      combo = GetComboBox2()
+      ComboBox07 = combo
+      combo = ComboBox2
       SetComboText(combo, _textC, SurfacePlot.Axis(1).Label.Text)
-      SetComboBox2(combo)
-      combo = GetComboBox08()
+      ComboBox2 = combo
+      combo = ComboBox08
       SetComboText(combo, _textB, SurfacePlot.Axis(3).Label.Text)
-      SetComboBox082(combo)
-      combo = GetComboBox1()
+      ComboBox08 = combo
+      combo = ComboBox1
       SetComboText(combo, _textB, SurfacePlot.Axis(2).Label.Text)
-      SetComboBox1(combo)
-      combo = GetAxis4LabelCombo()
+      ComboBox1 = combo
+      combo = Axis4LabelCombo
       SetComboText(combo, _textD, SurfacePlot.Axis(4).Label.Text)
-      SetAxis4LabelCombo(combo)
+      Axis4LabelCombo = combo
 
-      btn = GetButton072()
+      btn = Button072
       WireButtonClick(btn)
-      SetButton07(CType(btn, ButtonNC))
-      btn = GetButton2()
+      Button072 = CType(btn, ButtonNC)
+      btn = Button2
       WireButtonClick(btn)
-      SetButton2(CType(btn, ButtonNC))
-      btn = GetButton7()
+      Button2 = CType(btn, ButtonNC)
+      btn = Button7
       WireButtonClick(btn)
-      SetButton7(CType(btn, ButtonNC))
-      btn = GetButton13()
+      Button7 = CType(btn, ButtonNC)
+      btn = Button13
       WireButtonClick(btn)
-      SetButton132(CType(btn, ButtonNC))
-      btn = GetButton122()
+      Button13 = CType(btn, ButtonNC)
+      btn = Button122
       WireButtonClick(btn)
-      SetButton122(CType(btn, ButtonNC))
-      btn = GetButton142()
+      Button122 = CType(btn, ButtonNC)
+      btn = Button142
       WireButtonClick(btn)
-      SetButton142(CType(btn, ButtonNC))
-      btn = GetButton08()
+      Button142 = CType(btn, ButtonNC)
+      btn = Button08
       WireButtonClick(btn)
-      SetButton082(CType(btn, ButtonNC))
-      btn = GetButton1()
+      Button08 = CType(btn, ButtonNC)
+      btn = Button1
       WireButtonClick(btn)
-      SetButton1(CType(btn, ButtonNC))
-      btn = GetButton16()
+      Button1 = CType(btn, ButtonNC)
+      btn = Button16
       WireButtonClick(btn)
-      SetButton16(CType(btn, ButtonNC))
-      btn = GetButton11()
+      Button16 = CType(btn, ButtonNC)
+      btn = Button11
       WireButtonClick(btn)
-      SetButton11(CType(btn, ButtonNC))
-      btn = GetButton103()
+      Button11 = CType(btn, ButtonNC)
+      btn = Button103
       WireButtonClick(btn)
-      SetButton102(CType(btn, ButtonNC))
-      btn = GetButton8()
+      Button103 = CType(btn, ButtonNC)
+      btn = Button8
       WireButtonClick(btn)
-      SetButton8(CType(btn, ButtonNC))
-      btn = GetAxis4Button1()
+      Button8 = CType(btn, ButtonNC)
+      btn = Axis4Button1
       WireButtonClick(btn)
-      SetAxis4Button1(CType(btn, ButtonNC))
-      btn = GetAxis4Button2()
+      Axis4Button1 = CType(btn, ButtonNC)
+      btn = Axis4Button2
       WireButtonClick(btn)
-      SetAxis4Button2(CType(btn, ButtonNC))
-      btn = GetAxis4Button3()
+      Axis4Button2 = CType(btn, ButtonNC)
+      btn = Axis4Button3
       WireButtonClick(btn)
-      SetAxis4Button3(CType(btn, ButtonNC))
-      btn = GetButtonSlot3()
+      Axis4Button3 = CType(btn, ButtonNC)
+      btn = ButtonSlot3
       WireButtonClick(btn)
-      SetButtonSlot3(CType(btn, ButtonNC))
+      ButtonSlot3 = CType(btn, ButtonNC)
 
       ' The edit fields below are loaded from Comments(1) after the list is populated. Each
       ' position value is indexed by that comment's own LayType, so the fields show the layout
@@ -300,22 +300,22 @@ Partial Class SurfacePlot3DFrm
       With SurfacePlot.Labs.Comments(1)
          txt = GetTextBoxSlot5()
          SetTextBoxValue(0, txt, .Text)
-         SetTextBoxSlot5(txt)
+         TextBoxSlot5 = txt
          txt = GetTextBoxSlot7()
          SetTextBoxValue(0, txt, .LocationV(.LayType))
-         SetTextBoxSlot7(txt)
+         TextBoxSlot7 = txt
          txt = GetTextBoxSlot6()
          SetTextBoxValue(0, txt, .LocationH(.LayType))
-         SetTextBoxSlot6(txt)
+         TextBoxSlot6 = txt
          spin = GetSpinBoxSlot1()
          SetSpinBoxValue(spin, .Rotation(.LayType))
-         SetSpinBoxSlot1(spin)
+         SpinBoxSlot1 = spin
          spin = GetSpinBoxSlot2()
          SetSpinBoxValue(spin, .ShiftV(.LayType))
-         SetSpinBoxSlot2(spin)
+         SpinBoxSlot2 = spin
          spin = GetSpinBoxSlot3()
          SetSpinBoxValue(spin, .ShiftH(.LayType))
-         SetSpinBoxSlot3(spin)
+         SpinBoxSlot3 = spin
       End With
 
       Dim scaleItems As String = StringTable.ReadString(59565)
@@ -328,52 +328,52 @@ Partial Class SurfacePlot3DFrm
       ' item, and Scale 3 selects index 2. LogFormat and LogBaseId below are passed unchanged, so
       ' they must already be 0-based positions.
       SetComboSelectedIndex(combo, scaleItems, SurfacePlot.Axis(3).Scale - 1)
-      SetComboBoxA(combo)
+      ComboBoxA = combo
       combo = GetComboBoxD()
       SetComboSelectedIndex(combo, scaleItems, SurfacePlot.Axis(0).Scale - 1)
-      SetComboBoxD(combo)
-      combo = GetAxis4ScaleCombo()
+      ComboBoxD = combo
+      combo = Axis4ScaleCombo
       SetComboSelectedIndex(combo, scaleItems, SurfacePlot.Axis(4).Scale - 1)
-      SetAxis4ScaleCombo(combo)
-      combo = GetComboBoxC()
+      Axis4ScaleCombo = combo
+      combo = ComboBoxC
       SetComboSelectedIndex(combo, logFormatItems, SurfacePlot.Axis(3).LogFormat)
-      SetComboBoxC(combo)
-      combo = GetComboBoxF()
+      ComboBoxC = combo
+      combo = ComboBoxF
       SetComboSelectedIndex(combo, logFormatItems, SurfacePlot.Axis(0).LogFormat)
-      SetComboBoxF(combo)
-      combo = GetAxis4LogFormatCombo()
+      ComboBoxF = combo
+      combo = Axis4LogFormatCombo
       SetComboSelectedIndex(combo, logFormatItems, SurfacePlot.Axis(4).LogFormat)
-      SetAxis4LogFormatCombo(combo)
-      combo = GetComboBoxB()
+      Axis4LogFormatCombo = combo
+      combo = ComboBoxB
       SetComboSelectedIndex(combo, logBaseItems, SurfacePlot.Axis(3).LogBaseId)
-      SetComboBoxB(combo)
-      combo = GetComboBoxE()
+      ComboBoxB = combo
+      combo = ComboBoxE
       SetComboSelectedIndex(combo, logBaseItems, SurfacePlot.Axis(0).LogBaseId)
-      SetComboBoxE(combo)
-      combo = GetAxis4LogBaseCombo()
+      ComboBoxE = combo
+      combo = Axis4LogBaseCombo
       SetComboSelectedIndex(combo, logBaseItems, SurfacePlot.Axis(4).LogBaseId)
-      SetAxis4LogBaseCombo(combo)
+      Axis4LogBaseCombo = combo
 
       Dim minItems As String = StringTable.ReadString(59688)
-      combo = GetComboBox02()
+      combo = ComboBox02
       SetComboText(combo, minItems, SurfacePlot.Axis(2).Ref.MinHold)
-      SetComboBox022(combo)
-      combo = GetComboBox04()
+      ComboBox02 = combo
+      combo = ComboBox04
       SetComboText(combo, minItems, SurfacePlot.Axis(0).Ref.MinHold)
-      SetComboBox04(combo)
-      combo = GetAxis4MinCombo()
+      ComboBox04 = combo
+      combo = Axis4MinCombo
       SetComboText(combo, minItems, SurfacePlot.Axis(4).Ref.MinHold)
-      SetAxis4MinCombo(combo)
+      Axis4MinCombo = combo
       Dim maxItems As String = StringTable.ReadString(59763)
-      combo = GetComboBox012()
+      combo = ComboBox012
       SetComboText(combo, maxItems, SurfacePlot.Axis(2).Ref.MaxHold)
-      SetComboBox012(combo)
-      combo = GetComboBox03()
+      ComboBox012 = combo
+      combo = ComboBox03
       SetComboText(combo, maxItems, SurfacePlot.Axis(0).Ref.MaxHold)
-      SetComboBox03(combo)
-      combo = GetAxis4MaxCombo()
+      ComboBox03 = combo
+      combo = Axis4MaxCombo
       SetComboText(combo, maxItems, SurfacePlot.Axis(4).Ref.MaxHold)
-      SetAxis4MaxCombo(combo)
+      Axis4MaxCombo = combo
 
       Dim crossesItems As String = StringTable.ReadString(80173)
       combo = GetComboBox082()
@@ -382,478 +382,478 @@ Partial Class SurfacePlot3DFrm
       ' argument positions carry the meaning, not the variable names: from the second call on,
       ' combo2 is passed first and combo second.
       SplitComboTexts(combo, combo2, crossesItems, SurfacePlot.Axis(2).CrossesAxis)
-      SetComboBox85(combo2)
-      SetComboBox08(combo)
-      combo2 = GetComboBox072()
-      combo = GetComboBox82()
+      ComboBox84 = combo2
+      ComboBox082 = combo
+      combo2 = ComboBox072
+      combo = ComboBox82
       SplitComboTexts(combo2, combo, crossesItems, SurfacePlot.Axis(3).CrossesAxis)
-      SetComboBox83(combo)
-      SetComboBox07(combo2)
+      ComboBox82 = combo
+      ComboBox072 = combo2
       combo2 = GetComboBox05()
       combo = GetComboBox88()
       SplitComboTexts(combo2, combo, crossesItems, SurfacePlot.Axis(0).CrossesAxis)
-      SetComboBox89(combo)
-      SetComboBox052(combo2)
-      combo2 = GetComboBox062()
-      combo = GetComboBox92()
+      ComboBox88 = combo
+      ComboBox05 = combo2
+      combo2 = ComboBox062
+      combo = ComboBox92
       SplitComboTexts(combo2, combo, crossesItems, SurfacePlot.Axis(1).CrossesAxis)
-      SetComboBox93(combo)
-      SetComboBox06(combo2)
-      combo2 = GetAxis4CrossesCombo()
+      ComboBox92 = combo
+      ComboBox062 = combo2
+      combo2 = Axis4CrossesCombo
       combo = GetComboBox78()
       SplitComboTexts(combo2, combo, crossesItems, SurfacePlot.Axis(4).CrossesAxis)
-      SetComboBox79(combo)
-      SetAxis4CrossesCombo(combo2)
+      ComboBox78 = combo
+      Axis4CrossesCombo = combo2
       ' Runs once every axis label, scale, range and crossing control above has been filled.
       RebuildLegend()
 
-      chk = GetCheckBox162()
-      ctl = GetPanel02()
+      chk = CheckBox162
+      ctl = Panel02
       SyncCheckBoxState(chk, ctl, SurfacePlot.Axis(0).Line.Active)
-      SetPanel024(CType(ctl, PanelNC))
-      SetCheckBox16(CType(chk, CheckBoxNC))
-      chk = GetCheckBox15()
-      ctl = GetPanel6()
+      Panel02 = CType(ctl, PanelNC)
+      CheckBox162 = CType(chk, CheckBoxNC)
+      chk = CheckBox15
+      ctl = Panel6
       SyncCheckBoxState(chk, ctl, SurfacePlot.Axis(1).Line.Active)
-      SetPanel6(CType(ctl, PanelNC))
-      SetCheckBox15(CType(chk, CheckBoxNC))
-      chk = GetCheckBox24()
-      ctl = GetPanelNc7()
+      Panel6 = CType(ctl, PanelNC)
+      CheckBox15 = CType(chk, CheckBoxNC)
+      chk = CheckBox24
+      ctl = PanelNC7
       SyncCheckBoxState(chk, ctl, SurfacePlot.Axis(3).Line.Active)
-      SetPanelNc7(CType(ctl, PanelNC))
-      SetCheckBox24(CType(chk, CheckBoxNC))
-      chk = GetCheckBox23()
-      ctl = GetPanelNc6()
+      PanelNC7 = CType(ctl, PanelNC)
+      CheckBox24 = CType(chk, CheckBoxNC)
+      chk = CheckBox23
+      ctl = panelNC6
       SyncCheckBoxState(chk, ctl, SurfacePlot.Axis(2).Line.Active)
-      SetPanelNc6(CType(ctl, PanelNC))
-      SetCheckBox232(CType(chk, CheckBoxNC))
-      chk = GetAxis4LineCheckBox()
-      ctl = GetAxis4LinePanel()
+      panelNC6 = CType(ctl, PanelNC)
+      CheckBox23 = CType(chk, CheckBoxNC)
+      chk = Axis4LineCheckBox
+      ctl = Axis4LinePanel
       SyncCheckBoxState(chk, ctl, SurfacePlot.Axis(4).Line.Active)
-      SetAxis4LinePanel(CType(ctl, PanelNC))
-      SetAxis4LineCheckBox(CType(chk, CheckBoxNC))
+      Axis4LinePanel = CType(ctl, PanelNC)
+      Axis4LineCheckBox = CType(chk, CheckBoxNC)
       split = GetSplitButton1()
       InitLineGroupsSplitButton(split, SurfacePlot.Axis(0).Line)
-      SetSplitButton1(split)
+      SplitButton1 = split
       split = GetSplitButton7()
       InitLineGroupsSplitButton(split, SurfacePlot.Axis(1).Line)
-      SetSplitButton7(split)
+      SplitButton7 = split
       split = GetSplitButton8()
       InitLineGroupsSplitButton(split, SurfacePlot.Axis(3).Line)
-      SetSplitButton8(split)
+      SplitButton8 = split
       split = GetSplitButton22()
       InitLineGroupsSplitButton(split, SurfacePlot.Axis(2).Line)
-      SetSplitButton22(split)
-      split = GetAxis4LineSplitButton()
+      SplitButton22 = split
+      split = Axis4LineSplitButton
       InitLineGroupsSplitButton(split, SurfacePlot.Axis(4).Line)
-      SetAxis4LineSplitButton(split)
-      btn = GetButtonF()
+      Axis4LineSplitButton = split
+      btn = ButtonF
       WireButtonClick(btn)
-      SetButtonF(CType(btn, ButtonNC))
-      btn = GetButtonE()
+      ButtonF = CType(btn, ButtonNC)
+      btn = ButtonE
       WireButtonClick(btn)
-      SetButtonE(CType(btn, ButtonNC))
-      btn = GetAxis4Button4()
+      ButtonE = CType(btn, ButtonNC)
+      btn = Axis4Button4
       WireButtonClick(btn)
-      SetAxis4Button4(CType(btn, ButtonNC))
+      Axis4Button4 = CType(btn, ButtonNC)
 
-      chk = GetCheckBox22()
-      ctl = GetPanel1()
+      chk = CheckBox22
+      ctl = Panel1
       SyncCheckBoxState(chk, ctl, SurfacePlot.Axis(0).Ref.Active)
-      SetPanel1(CType(ctl, PanelNC))
-      SetCheckBox22(CType(chk, CheckBoxNC))
-      chk = GetCheckBox21()
-      ctl = GetPanel72()
+      Panel1 = CType(ctl, PanelNC)
+      CheckBox22 = CType(chk, CheckBoxNC)
+      chk = CheckBox21
+      ctl = Panel72
       SyncCheckBoxState(chk, ctl, SurfacePlot.Axis(1).Ref.Active)
-      SetPanel72(CType(ctl, PanelNC))
-      SetCheckBox21(CType(chk, CheckBoxNC))
-      chk = GetCheckBox26()
-      ctl = GetPanel8()
+      Panel72 = CType(ctl, PanelNC)
+      CheckBox21 = CType(chk, CheckBoxNC)
+      chk = CheckBox26
+      ctl = panel8
       SyncCheckBoxState(chk, ctl, SurfacePlot.Axis(3).Ref.Active)
-      SetPanel8(CType(ctl, PanelNC))
-      SetCheckBox23(CType(chk, CheckBoxNC))
-      chk = GetCheckBox25()
-      ctl = GetPanel2()
+      panel8 = CType(ctl, PanelNC)
+      CheckBox26 = CType(chk, CheckBoxNC)
+      chk = CheckBox25
+      ctl = Panel2
       SyncCheckBoxState(chk, ctl, SurfacePlot.Axis(2).Ref.Active)
-      SetPanel2(CType(ctl, PanelNC))
-      SetCheckBox14(CType(chk, CheckBoxNC))
-      chk = GetAxis4RefCheckBox()
-      ctl = GetAxis4RefPanel()
+      Panel2 = CType(ctl, PanelNC)
+      CheckBox25 = CType(chk, CheckBoxNC)
+      chk = Axis4RefCheckBox
+      ctl = Axis4RefPanel
       SyncCheckBoxState(chk, ctl, SurfacePlot.Axis(4).Ref.Active)
-      SetAxis4RefPanel(CType(ctl, PanelNC))
-      SetAxis4RefCheckBox(CType(chk, CheckBoxNC))
-      btn = GetButton132()
+      Axis4RefPanel = CType(ctl, PanelNC)
+      Axis4RefCheckBox = CType(chk, CheckBoxNC)
+      btn = Button132
       WireButtonClick(btn)
-      SetButton13(CType(btn, ButtonNC))
-      btn = GetButton15()
+      Button132 = CType(btn, ButtonNC)
+      btn = Button15
       WireButtonClick(btn)
-      SetButton15(CType(btn, ButtonNC))
-      btn = GetButton17()
+      Button15 = CType(btn, ButtonNC)
+      btn = Button17
       WireButtonClick(btn)
-      SetButton17(CType(btn, ButtonNC))
-      btn = GetButton14()
+      Button17 = CType(btn, ButtonNC)
+      btn = Button14
       WireButtonClick(btn)
-      SetButton14(CType(btn, ButtonNC))
-      btn = GetAxis4Button5()
+      Button14 = CType(btn, ButtonNC)
+      btn = Axis4Button5
       WireButtonClick(btn)
-      SetAxis4Button5(CType(btn, ButtonNC))
+      Axis4Button5 = CType(btn, ButtonNC)
       btn = CalculateButton()
       WireButtonClick(btn)
-      SetCalculateButton(CType(btn, ButtonNC))
+      CalculateButton = CType(btn, ButtonNC)
       btn = ClearButton()
       WireButtonClick(btn)
-      SetClearButton(CType(btn, ButtonNC))
+      ClearButton = CType(btn, ButtonNC)
       btn = PlotButton()
       WireButtonClick(btn)
-      SetPlotButton(CType(btn, ButtonNC))
+      PlotButton = CType(btn, ButtonNC)
       btn = SaveButton()
       WireButtonClick(btn)
-      SetSaveButton(CType(btn, ButtonNC))
-      btn = GetExtraActionButton()
+      SaveButton = CType(btn, ButtonNC)
+      btn = ExtraActionButton
       WireButtonClick(btn)
-      SetExtraActionButton(CType(btn, ButtonNC))
+      ExtraActionButton = CType(btn, ButtonNC)
 
-      chk = GetCheckBox18()
+      chk = CheckBox18
       ' For tick marks the companion is a button rather than a panel. The same buttons get their
       ' click wiring further down, after their state has been synced here.
-      ctl = GetButton112()
+      ctl = Button112
       SyncCheckBoxState(chk, ctl, SurfacePlot.Axis(0).TickMajor.Active)
-      SetButton112(CType(ctl, ButtonNC))
-      SetCheckBox18(CType(chk, CheckBoxNC))
-      chk = GetCheckBox17()
-      ctl = GetButton19()
+      Button112 = CType(ctl, ButtonNC)
+      CheckBox18 = CType(chk, CheckBoxNC)
+      chk = CheckBox17
+      ctl = Button19
       SyncCheckBoxState(chk, ctl, SurfacePlot.Axis(1).TickMajor.Active)
-      SetButton19(CType(ctl, ButtonNC))
-      SetCheckBox17(CType(chk, CheckBoxNC))
-      chk = GetCheckBox20()
-      ctl = GetButton12()
+      Button19 = CType(ctl, ButtonNC)
+      CheckBox17 = CType(chk, CheckBoxNC)
+      chk = CheckBox20
+      ctl = Button12
       SyncCheckBoxState(chk, ctl, SurfacePlot.Axis(0).TickMinor.Active)
-      SetButton12(CType(ctl, ButtonNC))
-      SetCheckBox20(CType(chk, CheckBoxNC))
-      chk = GetCheckBox192()
-      ctl = GetButton18()
+      Button12 = CType(ctl, ButtonNC)
+      CheckBox20 = CType(chk, CheckBoxNC)
+      chk = CheckBox192
+      ctl = Button18
       SyncCheckBoxState(chk, ctl, SurfacePlot.Axis(1).TickMinor.Active)
-      SetButton18(CType(ctl, ButtonNC))
-      SetCheckBox193(CType(chk, CheckBoxNC))
-      chk = GetCheckBox4()
-      ctl = GetButton10()
+      Button18 = CType(ctl, ButtonNC)
+      CheckBox192 = CType(chk, CheckBoxNC)
+      chk = CheckBox4
+      ctl = Button10
       SyncCheckBoxState(chk, ctl, SurfacePlot.Axis(3).TickMajor.Active)
-      SetButton10(CType(ctl, ButtonNC))
-      SetCheckBox4(CType(chk, CheckBoxNC))
-      chk = GetCheckBox3()
-      ctl = GetButton21()
+      Button10 = CType(ctl, ButtonNC)
+      CheckBox4 = CType(chk, CheckBoxNC)
+      chk = CheckBox3
+      ctl = Button21
       SyncCheckBoxState(chk, ctl, SurfacePlot.Axis(2).TickMajor.Active)
-      SetButton21(CType(ctl, ButtonNC))
-      SetCheckBox3(CType(chk, CheckBoxNC))
-      chk = GetCheckBox6()
-      ctl = GetButton09()
+      Button21 = CType(ctl, ButtonNC)
+      CheckBox3 = CType(chk, CheckBoxNC)
+      chk = CheckBox6
+      ctl = Button09
       SyncCheckBoxState(chk, ctl, SurfacePlot.Axis(3).TickMinor.Active)
-      SetButton09(CType(ctl, ButtonNC))
-      SetCheckBox6(CType(chk, CheckBoxNC))
-      chk = GetCheckBox5()
-      ctl = GetButton20()
+      Button09 = CType(ctl, ButtonNC)
+      CheckBox6 = CType(chk, CheckBoxNC)
+      chk = CheckBox5
+      ctl = Button20
       SyncCheckBoxState(chk, ctl, SurfacePlot.Axis(2).TickMinor.Active)
-      SetButton20(CType(ctl, ButtonNC))
-      SetCheckBox5(CType(chk, CheckBoxNC))
-      chk = GetAxis4TickMajorCheckBox()
-      ctl = GetAxis4TickMajorButton()
+      Button20 = CType(ctl, ButtonNC)
+      CheckBox5 = CType(chk, CheckBoxNC)
+      chk = Axis4TickMajorCheckBox
+      ctl = Axis4TickMajorButton
       SyncCheckBoxState(chk, ctl, SurfacePlot.Axis(4).TickMajor.Active)
-      SetAxis4TickMajorButton(CType(ctl, ButtonNC))
-      SetAxis4TickMajorCheckBox(CType(chk, CheckBoxNC))
-      chk = GetAxis4TickMinorCheckBox()
-      ctl = GetAxis4TickMinorButton()
+      Axis4TickMajorButton = CType(ctl, ButtonNC)
+      Axis4TickMajorCheckBox = CType(chk, CheckBoxNC)
+      chk = Axis4TickMinorCheckBox
+      ctl = Axis4TickMinorButton
       SyncCheckBoxState(chk, ctl, SurfacePlot.Axis(4).TickMinor.Active)
-      SetAxis4TickMinorButton(CType(ctl, ButtonNC))
-      SetAxis4TickMinorCheckBox(CType(chk, CheckBoxNC))
+      Axis4TickMinorButton = CType(ctl, ButtonNC)
+      Axis4TickMinorCheckBox = CType(chk, CheckBoxNC)
 
       ' These are the tick buttons synced above; each is fetched, wired and stored again, so the
       ' sync and the wiring both act on the stored control.
-      btn = GetButton112()
+      btn = Button112
       WireButtonClick(btn)
-      SetButton112(CType(btn, ButtonNC))
-      btn = GetButton12()
+      Button112 = CType(btn, ButtonNC)
+      btn = Button12
       WireButtonClick(btn)
-      SetButton12(CType(btn, ButtonNC))
-      btn = GetButton19()
+      Button12 = CType(btn, ButtonNC)
+      btn = Button19
       WireButtonClick(btn)
-      SetButton19(CType(btn, ButtonNC))
-      btn = GetButton18()
+      Button19 = CType(btn, ButtonNC)
+      btn = Button18
       WireButtonClick(btn)
-      SetButton18(CType(btn, ButtonNC))
-      btn = GetButton10()
+      Button18 = CType(btn, ButtonNC)
+      btn = Button10
       WireButtonClick(btn)
-      SetButton10(CType(btn, ButtonNC))
-      btn = GetButton09()
+      Button10 = CType(btn, ButtonNC)
+      btn = Button09
       WireButtonClick(btn)
-      SetButton09(CType(btn, ButtonNC))
-      btn = GetButton21()
+      Button09 = CType(btn, ButtonNC)
+      btn = Button21
       WireButtonClick(btn)
-      SetButton21(CType(btn, ButtonNC))
-      btn = GetButton20()
+      Button21 = CType(btn, ButtonNC)
+      btn = Button20
       WireButtonClick(btn)
-      SetButton20(CType(btn, ButtonNC))
-      btn = GetAxis4TickMajorButton()
+      Button20 = CType(btn, ButtonNC)
+      btn = Axis4TickMajorButton
       WireButtonClick(btn)
-      SetAxis4TickMajorButton(CType(btn, ButtonNC))
-      btn = GetAxis4TickMinorButton()
+      Axis4TickMajorButton = CType(btn, ButtonNC)
+      btn = Axis4TickMinorButton
       WireButtonClick(btn)
-      SetAxis4TickMinorButton(CType(btn, ButtonNC))
-      btn = GetButtonC()
+      Axis4TickMinorButton = CType(btn, ButtonNC)
+      btn = ButtonC
       WireButtonClick(btn)
-      SetButtonC(CType(btn, ButtonNC))
-      btn = GetButtonG()
+      ButtonC = CType(btn, ButtonNC)
+      btn = ButtonG
       WireButtonClick(btn)
-      SetButtonG(CType(btn, ButtonNC))
-      btn = GetButtonD()
+      ButtonG = CType(btn, ButtonNC)
+      btn = ButtonD
       WireButtonClick(btn)
-      SetButtonD(CType(btn, ButtonNC))
-      btn = GetButton014()
+      ButtonD = CType(btn, ButtonNC)
+      btn = Button014
       WireButtonClick(btn)
-      SetButton012(CType(btn, ButtonNC))
-      btn = GetAxis4TickButton1()
+      Button014 = CType(btn, ButtonNC)
+      btn = Axis4TickButton1
       WireButtonClick(btn)
-      SetAxis4TickButton1(CType(btn, ButtonNC))
-      btn = GetAxis4TickButton2()
+      Axis4TickButton1 = CType(btn, ButtonNC)
+      btn = Axis4TickButton2
       WireButtonClick(btn)
-      SetAxis4TickButton2(CType(btn, ButtonNC))
+      Axis4TickButton2 = CType(btn, ButtonNC)
 
       ' The location fields show ExtraSymbols.Ref(1), and the symbol split button below shows
       ' ExtraSymbols.Group(1).
       With SurfacePlot.ExtraSymbols.Ref(1)
          txt = GetTextBoxSlot9()
          SetTextBoxValue(0, txt, .LocationX)
-         SetTextBoxSlot9(txt)
+         TextBoxSlot9 = txt
          txt = GetTextBoxSlot8()
          SetTextBoxValue(0, txt, .LocationY)
-         SetTextBoxSlot8(txt)
+         TextBoxSlot8 = txt
       End With
-      split = GetSplitButtonSlot2()
+      split = SplitButtonSlot2
       InitSymbolSplitButton(split, SurfacePlot.ExtraSymbols.Group(1))
-      SetSplitButtonSlot2(split)
+      SplitButtonSlot2 = split
       PopulateGroupList(0)
-      btn = GetButton06()
+      btn = Button06
       WireButtonClick(btn)
-      SetButton062(CType(btn, ButtonNC))
-      btn = GetButton052()
+      Button06 = CType(btn, ButtonNC)
+      btn = Button052
       WireButtonClick(btn)
-      SetButton05(CType(btn, ButtonNC))
-      btn = GetButton082()
+      Button052 = CType(btn, ButtonNC)
+      btn = Button082
       WireButtonClick(btn)
-      SetButton08(CType(btn, ButtonNC))
-      btn = GetButton07()
+      Button082 = CType(btn, ButtonNC)
+      btn = Button07
       WireButtonClick(btn)
-      SetButton072(CType(btn, ButtonNC))
+      Button07 = CType(btn, ButtonNC)
       FillPaintListBox(0)
 
-      chk = GetCheck03()
+      chk = Check03
       ctl = GetSplit02()
       SyncCheckBoxState(chk, ctl, SurfacePlot.PD.ShowBackgroundFrame)
-      SetSplit02(CType(ctl, SplitButton))
-      SetCheck03(CType(chk, CheckBoxNC))
-      chk = GetCheck02()
-      ctl = GetPanel043()
+      Split02 = CType(ctl, SplitButton)
+      Check03 = CType(chk, CheckBoxNC)
+      chk = Check02
+      ctl = Panel043
       SyncCheckBoxState(chk, ctl, SurfacePlot.PD.ShowBackgroundFill)
-      SetPanel043(CType(ctl, PanelNC))
-      SetCheck02(CType(chk, CheckBoxNC))
-      chk = GetCheck01()
-      ctl = GetPanel023()
+      Panel043 = CType(ctl, PanelNC)
+      Check02 = CType(chk, CheckBoxNC)
+      chk = Check01
+      ctl = Panel023
       SyncCheckBoxState(chk, ctl, SurfacePlot.PD.ShowInteriorFill)
-      SetPanel02(CType(ctl, PanelNC))
-      SetCheck01(CType(chk, CheckBoxNC))
+      Panel023 = CType(ctl, PanelNC)
+      Check01 = CType(chk, CheckBoxNC)
       split = GetSplit02()
       InitLineGroupsSplitButton(split, SurfacePlot.PD.BackgroundFrame)
-      SetSplit02(split)
-      split = GetSplit03()
+      Split02 = split
+      split = Split03
       InitFillSplitButton(split, SurfacePlot.PD.BackgroundFill)
-      SetSplit03(split)
-      split = GetSplit012()
+      Split03 = split
+      split = Split012
       InitFillSplitButton(split, SurfacePlot.PD.InteriorFill)
-      SetSplit01(split)
-      spin = GetSpin11()
+      Split012 = split
+      spin = Spin11
       SetSpinBoxValue(spin, SurfacePlot.PD.BackgroundTransparency)
-      SetSpin11(spin)
-      spin = GetSpin10()
+      Spin11 = spin
+      spin = Spin10
       SetSpinBoxValue(spin, SurfacePlot.PD.InteriorTransparency)
-      SetSpin10(spin)
-      spin = GetSpin17()
+      Spin10 = spin
+      spin = Spin17
       SetSpinBoxValue(spin, SurfacePlot.PD.Margin(3))
-      SetSpin17(spin)
-      spin = GetSpin16()
+      Spin17 = spin
+      spin = Spin16
       SetSpinBoxValue(spin, SurfacePlot.PD.Margin(2))
-      SetSpin16(spin)
-      spin = GetSpin15()
+      Spin16 = spin
+      spin = Spin15
       SetSpinBoxValue(spin, SurfacePlot.PD.Margin(0))
-      SetSpin15(spin)
-      spin = GetSpin14()
+      Spin15 = spin
+      spin = Spin14
       SetSpinBoxValue(spin, SurfacePlot.PD.Margin(1))
-      SetSpin14(spin)
-      spin = GetSpin12()
+      Spin14 = spin
+      spin = Spin12
       SetSpinBoxValue(spin, SurfacePlot.PD.DataHeight)
-      SetSpin12(spin)
-      spin = GetSpin13()
+      Spin12 = spin
+      spin = Spin13
       SetSpinBoxValue(spin, SurfacePlot.PD.DataWidth)
-      SetSpin13(spin)
+      Spin13 = spin
       ' Both panels start disabled whatever the stored settings hold.
       GetPanelControl23().Enabled = False
       GetPanelControl48().Enabled = False
       PopulateRefList(0)
       PopulateLegendList(0)
-      btn = GetButton9()
+      btn = Button9
       WireButtonClick(btn)
-      SetButton9(CType(btn, ButtonNC))
-      btn = GetButton34()
+      Button9 = CType(btn, ButtonNC)
+      btn = Button34
       WireButtonClick(btn)
-      SetButton34(CType(btn, ButtonNC))
+      Button34 = CType(btn, ButtonNC)
       InitializeLegendOptions()
 
-      chk = GetCheckBox37()
-      ctl = GetPanel31()
+      chk = CheckBox37
+      ctl = Panel31
       SyncCheckBoxState(chk, ctl, SurfacePlot.Legend.Label.Active)
-      SetPanel31(CType(ctl, PanelNC))
-      SetCheckBox37(CType(chk, CheckBoxNC))
-      chk = GetCheckBox32()
-      ctl = GetPanel33()
+      Panel31 = CType(ctl, PanelNC)
+      CheckBox37 = CType(chk, CheckBoxNC)
+      chk = CheckBox32
+      ctl = Panel33
       SyncCheckBoxState(chk, ctl, SurfacePlot.Legend.Label2.Active)
-      SetPanel33(CType(ctl, PanelNC))
-      SetCheckBox32(CType(chk, CheckBoxNC))
-      chk = GetCheckBox032()
+      Panel33 = CType(ctl, PanelNC)
+      CheckBox32 = CType(chk, CheckBoxNC)
+      chk = CheckBox032
       SyncCheckBoxState(chk, SurfacePlot.Legend.Active)
-      SetCheckBox03(CType(chk, CheckBoxNC))
-      chk = GetCheckBox1()
+      CheckBox032 = CType(chk, CheckBoxNC)
+      chk = CheckBox1
       ctl = GetSplitButton13()
       SyncCheckBoxState(chk, ctl, SurfacePlot.Legend.ShowFrame)
-      SetSplitButton12(CType(ctl, SplitButton))
-      SetCheckBox1(CType(chk, CheckBoxNC))
-      chk = GetCheckBox2()
-      ctl = GetPanelNc17()
+      SplitButton13 = CType(ctl, SplitButton)
+      CheckBox1 = CType(chk, CheckBoxNC)
+      chk = CheckBox2
+      ctl = PanelNC17
       SyncCheckBoxState(chk, ctl, SurfacePlot.Legend.ShowFill)
-      SetPanelNc17(CType(ctl, PanelNC))
-      SetCheckBox2(CType(chk, CheckBoxNC))
-      chk = GetCheckBox13()
+      PanelNC17 = CType(ctl, PanelNC)
+      CheckBox2 = CType(chk, CheckBoxNC)
+      chk = CheckBox13
       SyncCheckBoxState(chk, SurfacePlot.Legend.VLab(1).NewColumn)
-      SetCheckBox13(CType(chk, CheckBoxNC))
-      chk = GetCheckBox142()
+      CheckBox13 = CType(chk, CheckBoxNC)
+      chk = CheckBox142
       SyncCheckBoxState(chk, SurfacePlot.Legend.SLab(1).NewColumn)
-      SetCheckBox143(CType(chk, CheckBoxNC))
-      chk = GetCheckBox40()
-      ctl = GetPanel38()
+      CheckBox142 = CType(chk, CheckBoxNC)
+      chk = CheckBox40
+      ctl = Panel38
       SyncCheckBoxState(chk, ctl, SurfacePlot.Legend.VLab(1).ShowVertSpace)
-      SetPanel38(CType(ctl, PanelNC))
-      SetCheckBox40(CType(chk, CheckBoxNC))
-      chk = GetCheckBox43()
-      ctl = GetPanel41()
+      Panel38 = CType(ctl, PanelNC)
+      CheckBox40 = CType(chk, CheckBoxNC)
+      chk = CheckBox43
+      ctl = Panel41
       SyncCheckBoxState(chk, ctl, SurfacePlot.Legend.SLab(1).ShowVertSpace)
-      SetPanel41(CType(ctl, PanelNC))
-      SetCheckBox43(CType(chk, CheckBoxNC))
-      chk = GetCheckBox53()
-      ctl = GetPanel49()
+      Panel41 = CType(ctl, PanelNC)
+      CheckBox43 = CType(chk, CheckBoxNC)
+      chk = CheckBox53
+      ctl = Panel49
       SyncCheckBoxState(chk, ctl, SurfacePlot.Legend.VLab(1).CustomTitle)
-      SetPanel49(CType(ctl, PanelNC))
-      SetCheckBox53(CType(chk, CheckBoxNC))
-      chk = GetCheckBoxA()
-      ctl = GetPanel542()
+      Panel49 = CType(ctl, PanelNC)
+      CheckBox53 = CType(chk, CheckBoxNC)
+      chk = CheckBoxA
+      ctl = Panel542
       SyncCheckBoxState(chk, ctl, SurfacePlot.Legend.SLab(1).CustomTitle)
-      SetMainPanel(CType(ctl, PanelNC))
-      SetCheckBoxA(CType(chk, CheckBoxNC))
+      Panel542 = CType(ctl, PanelNC)
+      CheckBoxA = CType(chk, CheckBoxNC)
       Dim legendTitleItems As String = StringTable.ReadString(60160)
-      combo2 = GetComboBox022()
+      combo2 = ComboBox022
       SetComboText(combo2, legendTitleItems, SurfacePlot.Legend.Label.Text)
-      SetComboBox02(combo2)
-      combo2 = GetComboBox35()
+      ComboBox022 = combo2
+      combo2 = ComboBox35
       SetComboText(combo2, legendTitleItems, SurfacePlot.Legend.Label2.Text)
-      SetComboBox35(combo2)
-      split = GetSplitButton2()
+      ComboBox35 = combo2
+      split = SplitButton2
       InitFillSplitButton(split, SurfacePlot.Legend.Fill)
-      SetSplitButton2(split)
+      SplitButton2 = split
       split = GetSplitButton13()
       InitLineGroupsSplitButton(split, SurfacePlot.Legend.Frame)
-      SetSplitButton12(split)
-      btn = GetButton02()
+      SplitButton13 = split
+      btn = Button02
       WireButtonClick(btn)
-      SetButton02(CType(btn, ButtonNC))
-      btn = GetButton36()
+      Button02 = CType(btn, ButtonNC)
+      btn = Button36
       WireButtonClick(btn)
-      SetButton36(CType(btn, ButtonNC))
-      btn = GetButton013()
+      Button36 = CType(btn, ButtonNC)
+      btn = Button013
       WireButtonClick(btn)
-      SetButton013(CType(btn, ButtonNC))
-      btn = GetButtonControl14()
+      Button013 = CType(btn, ButtonNC)
+      btn = ButtonControl14
       WireButtonClick(btn)
-      SetButtonControl14(CType(btn, ButtonNC))
-      btn = GetButtonControl31()
+      ButtonControl14 = CType(btn, ButtonNC)
+      btn = ButtonControl31
       WireButtonClick(btn)
-      SetButtonControl31(CType(btn, ButtonNC))
-      btn = GetButtonControl13()
+      ButtonControl31 = CType(btn, ButtonNC)
+      btn = ButtonControl13
       WireButtonClick(btn)
-      SetButtonControl13(CType(btn, ButtonNC))
-      btn = GetButtonControl29()
+      ButtonControl13 = CType(btn, ButtonNC)
+      btn = ButtonControl29
       WireButtonClick(btn)
-      SetButtonControl29(CType(btn, ButtonNC))
-      btn = GetButtonControl20()
+      ButtonControl29 = CType(btn, ButtonNC)
+      btn = ButtonControl20
       WireButtonClick(btn)
-      SetButtonControl20(CType(btn, ButtonNC))
-      btn = GetButtonControl52()
+      ButtonControl20 = CType(btn, ButtonNC)
+      btn = ButtonControl52
       WireButtonClick(btn)
-      SetButtonControl52(CType(btn, ButtonNC))
-      btn = GetButtonControl19()
+      ButtonControl52 = CType(btn, ButtonNC)
+      btn = ButtonControl19
       WireButtonClick(btn)
-      SetButtonControl19(CType(btn, ButtonNC))
-      btn = GetButtonControl50()
+      ButtonControl19 = CType(btn, ButtonNC)
+      btn = ButtonControl50
       WireButtonClick(btn)
-      SetButtonControl50(CType(btn, ButtonNC))
+      ButtonControl50 = CType(btn, ButtonNC)
 
-      spin = GetSpinBox012()
+      spin = SpinBox012
       SetSpinBoxValue(spin, SurfacePlot.Ex.NumPoints)
-      SetSpinBox012(spin)
+      SpinBox012 = spin
       ' CStr formats a fractional value with the current culture's decimal separator. For example,
       ' 2.5 shows as "2,5" where the comma is the separator, and whatever reads these texts back
       ' must use the same culture.
       Dim rangeItems As String = StringTable.ReadString(60213)
-      combo2 = GetComboBox10()
+      combo2 = ComboBox10
       SetComboText(combo2, rangeItems, CStr(SurfacePlot.Ex.XMin))
-      SetComboBox10(combo2)
-      combo2 = GetComboBox09()
+      ComboBox10 = combo2
+      combo2 = ComboBox09
       SetComboText(combo2, rangeItems, CStr(SurfacePlot.Ex.XMax))
-      SetComboBox09(combo2)
-      combo2 = GetComboBox12()
+      ComboBox09 = combo2
+      combo2 = ComboBox12
       SetComboText(combo2, rangeItems, CStr(SurfacePlot.Ex.YMin))
-      SetComboBox12(combo2)
-      combo2 = GetComboBox112()
+      ComboBox12 = combo2
+      combo2 = ComboBox112
       SetComboText(combo2, rangeItems, CStr(SurfacePlot.Ex.YMax))
-      SetComboBox11(combo2)
-      combo2 = GetComboBox01()
+      ComboBox112 = combo2
+      combo2 = ComboBox01
       SetComboText(combo2, rangeItems, CStr(SurfacePlot.Ex.ZMin))
-      SetZMinCombo(combo2)
-      combo2 = GetZMaxCombo()
+      ComboBox01 = combo2
+      combo2 = ZMaxCombo
       SetComboText(combo2, rangeItems, CStr(SurfacePlot.Ex.ZMax))
-      SetZMaxCombo(combo2)
-      chk = GetCheckBox013()
+      ZMaxCombo = combo2
+      chk = CheckBox013
       SyncCheckBoxState(chk, SurfacePlot.Ex.XIntsOnly)
-      SetCheckBox01(CType(chk, CheckBoxNC))
-      chk = GetCheckBox024()
+      CheckBox013 = CType(chk, CheckBoxNC)
+      chk = CheckBox024
       SyncCheckBoxState(chk, SurfacePlot.Ex.YIntsOnly)
-      SetCheckBox02(CType(chk, CheckBoxNC))
-      chk = GetCheck04()
+      CheckBox024 = CType(chk, CheckBoxNC)
+      chk = Check04
       SyncCheckBoxState(chk, SurfacePlot.Ex.ZIntsOnly)
-      SetCheck04(CType(chk, CheckBoxNC))
-      btn = GetButton092()
+      Check04 = CType(chk, CheckBoxNC)
+      btn = Button092
       WireButtonClick(btn)
-      SetButton092(CType(btn, ButtonNC))
-      btn = GetButton51()
+      Button092 = CType(btn, ButtonNC)
+      btn = Button51
       WireButtonClick(btn)
-      SetButton51(CType(btn, ButtonNC))
-      btn = GetButton50()
+      Button51 = CType(btn, ButtonNC)
+      btn = Button50
       WireButtonClick(btn)
-      SetButton50(CType(btn, ButtonNC))
-      btn = GetButtonB()
+      Button50 = CType(btn, ButtonNC)
+      btn = ButtonB
       WireButtonClick(btn)
-      SetButtonB(CType(btn, ButtonNC))
-      btn = GetButtonA()
+      ButtonB = CType(btn, ButtonNC)
+      btn = ButtonA
       WireButtonClick(btn)
-      SetButtonA(CType(btn, ButtonNC))
-      spin = GetSpinBox1()
+      ButtonA = CType(btn, ButtonNC)
+      spin = SpinBox1
       SetSpinBoxValue(spin, SurfacePlot.Legend.Transparency)
-      SetSpinBox1(spin)
+      SpinBox1 = spin
 
       Dim vlabColorItems As String = StringTable.ReadString(60469)
       Dim slabColorItems As String = StringTable.ReadString(60539)
@@ -862,35 +862,35 @@ Partial Class SurfacePlot3DFrm
       Dim squaresItems As String = StringTable.ReadString(60919)
       Dim directionItems As String = StringTable.ReadString(61168)
       Dim columnItems As String = StringTable.ReadString(61201)
-      combo2 = GetComboBox11()
+      combo2 = ComboBox11
       ' Each index comes straight from the stored legend value, so these values are 0-based
       ' positions in their item lists. A value past the end of a list has no item to select.
       SetComboSelectedIndex(combo2, symDisplayItems, SurfacePlot.Legend.GLabSymDisplayType)
-      SetComboBox112(combo2)
-      combo2 = GetComboBox9()
+      ComboBox11 = combo2
+      combo2 = ComboBox9
       SetComboSelectedIndex(combo2, symSizeItems, SurfacePlot.Legend.GLabUseActualSymSize)
-      SetComboBox9(combo2)
-      combo2 = GetComboBox20()
+      ComboBox9 = combo2
+      combo2 = ComboBox20
       SetComboSelectedIndex(combo2, squaresItems, SurfacePlot.Legend.SLabDisplayAsSquares)
-      SetComboBox20(combo2)
-      combo2 = GetComboBox22()
+      ComboBox20 = combo2
+      combo2 = ComboBox22
       SetComboSelectedIndex(combo2, symSizeItems, SurfacePlot.Legend.SLabUseActualSymSize)
-      SetComboBox22(combo2)
-      combo2 = GetComboBox27()
+      ComboBox22 = combo2
+      combo2 = ComboBox27
       SetComboSelectedIndex(combo2, columnItems, SurfacePlot.Legend.NumColumns)
-      SetComboBox27(combo2)
-      combo2 = GetComboBox30()
+      ComboBox27 = combo2
+      combo2 = ComboBox30
       SetComboSelectedIndex(combo2, directionItems, SurfacePlot.Legend.EntryDirection)
-      SetComboBox30(combo2)
-      combo2 = GetComboBoxControl12()
+      ComboBox30 = combo2
+      combo2 = ComboBoxControl12
       SetComboSelectedIndex(combo2, vlabColorItems, SurfacePlot.Legend.VLabColorSource)
-      SetComboBoxControl12(combo2)
-      combo2 = GetComboBoxControl45()
+      ComboBoxControl12 = combo2
+      combo2 = ComboBoxControl45
       SetComboSelectedIndex(combo2, StringTable.ReadString(61481), SurfacePlot.Legend.VLabWidthSource)
-      SetComboBoxControl45(combo2)
-      combo2 = GetComboBoxControl18()
+      ComboBoxControl45 = combo2
+      combo2 = ComboBoxControl18
       SetComboSelectedIndex(combo2, slabColorItems, SurfacePlot.Legend.SLabColorSource)
-      SetComboBoxControl18(combo2)
+      ComboBoxControl18 = combo2
       ' A width source of 0 disables the width panel; any other value enables it.
       If SurfacePlot.Legend.VLabWidthSource = 0 Then
          GetPanelControl39().Enabled = False
@@ -900,196 +900,196 @@ Partial Class SurfacePlot3DFrm
 
       spin = GetSpinBox39()
       SetSpinBoxValue(spin, SurfacePlot.Legend.VLab(1).VerticalSpace)
-      SetSpinBox39(spin)
+      SpinBox39 = spin
       spin = GetSpinBox42()
       SetSpinBoxValue(spin, SurfacePlot.Legend.SLab(1).VerticalSpace)
-      SetSpinBox42(spin)
-      spin = GetSpinBoxControl06()
+      SpinBox42 = spin
+      spin = SpinBoxControl06
       SetSpinBoxValue(spin, SurfacePlot.Legend.GLab(0).SymbolSize)
-      SetSpinBoxControl06(spin)
-      spin = GetSpinBox262()
+      SpinBoxControl06 = spin
+      spin = SpinBox262
       SetSpinBoxValue(spin, SurfacePlot.Legend.SLab(0).SymbolSize)
-      SetSpinBox26(spin)
+      SpinBox262 = spin
       spin = GetSpinBox17()
       SetSpinBoxValue(spin, SurfacePlot.Legend.SLab(1).SymbolSize)
-      SetSpinBox17(spin)
-      spin = GetSpinBoxControl40()
+      SpinBox17 = spin
+      spin = SpinBoxControl40
       SetSpinBoxValue(spin, SurfacePlot.Legend.VLab(0).Width)
-      SetSpinBoxControl40(spin)
-      spin = GetSpinBoxControl42()
+      SpinBoxControl40 = spin
+      spin = SpinBoxControl42
       SetSpinBoxValue(spin, SurfacePlot.Legend.VLab(0).Length)
-      SetSpinBoxControl42(spin)
+      SpinBoxControl42 = spin
       spin = GetSpinBoxControl27()
       SetSpinBoxValue(spin, SurfacePlot.Legend.VLab(1).Width)
-      SetSpinBoxControl27(spin)
+      SpinBoxControl27 = spin
       spin = GetSpinBoxControl25()
       SetSpinBoxValue(spin, SurfacePlot.Legend.VLab(1).Length)
-      SetSpinBoxControl25(spin)
+      SpinBoxControl25 = spin
       txt = GetTextBox52()
       SetTextBoxValue(1, txt, SurfacePlot.Legend.VLab(1).Title.Text)
-      SetTextBox52(txt)
+      TextBox52 = txt
       txt = GetTextBoxA()
       SetTextBoxValue(1, txt, SurfacePlot.Legend.SLab(1).Title.Text)
-      SetTextBoxA(txt)
+      TextBoxA = txt
       txt = GetTextBox4()
       SetTextBoxValue(1, txt, SurfacePlot.Legend.VLab(1).TxT.Text)
-      SetTextBox4(txt)
+      TextBox4 = txt
       txt = GetTextBox5()
       SetTextBoxValue(1, txt, SurfacePlot.Legend.SLab(1).TxT.Text)
-      SetTextBox5(txt)
+      TextBox5 = txt
 
-      chk = GetCheckBoxControl36()
-      ctl = GetPanelControl30()
+      chk = CheckBoxControl36
+      ctl = PanelControl30
       SyncCheckBoxState(chk, ctl, SurfacePlot.Legend.VLab(1).CustomFont)
-      SetPanelControl30(CType(ctl, PanelNC))
-      SetCheckBoxControl36(CType(chk, CheckBoxNC))
-      chk = GetCheckBoxControl35()
-      ctl = GetPanelControl28()
+      PanelControl30 = CType(ctl, PanelNC)
+      CheckBoxControl36 = CType(chk, CheckBoxNC)
+      chk = CheckBoxControl35
+      ctl = PanelControl28
       SyncCheckBoxState(chk, ctl, SurfacePlot.Legend.VLab(1).CustomLayout)
-      SetPanelControl28(CType(ctl, PanelNC))
-      SetCheckBoxControl35(CType(chk, CheckBoxNC))
-      chk = GetCheckBoxControl34()
-      ctl = GetPanelControl26()
+      PanelControl28 = CType(ctl, PanelNC)
+      CheckBoxControl35 = CType(chk, CheckBoxNC)
+      chk = CheckBoxControl34
+      ctl = PanelControl26
       SyncCheckBoxState(chk, ctl, SurfacePlot.Legend.VLab(1).CustomWidth)
-      SetPanelControl26(CType(ctl, PanelNC))
-      SetCheckBoxControl34(CType(chk, CheckBoxNC))
-      chk = GetCheckBoxControl33()
-      ctl = GetPanelControl24()
+      PanelControl26 = CType(ctl, PanelNC)
+      CheckBoxControl34 = CType(chk, CheckBoxNC)
+      chk = CheckBoxControl33
+      ctl = PanelControl24
       SyncCheckBoxState(chk, ctl, SurfacePlot.Legend.VLab(1).CustomLength)
-      SetPanelControl24(CType(ctl, PanelNC))
-      SetCheckBoxControl33(CType(chk, CheckBoxNC))
-      chk = GetCheckBoxControl55()
-      ctl = GetPanelControl51()
+      PanelControl24 = CType(ctl, PanelNC)
+      CheckBoxControl33 = CType(chk, CheckBoxNC)
+      chk = CheckBoxControl55
+      ctl = PanelControl51
       SyncCheckBoxState(chk, ctl, SurfacePlot.Legend.SLab(1).CustomFont)
-      SetPanelControl51(CType(ctl, PanelNC))
-      SetCheckBox0(CType(chk, CheckBoxNC))
-      chk = GetCheckBoxControl54()
-      ctl = GetPanelControl49()
+      PanelControl51 = CType(ctl, PanelNC)
+      CheckBoxControl55 = CType(chk, CheckBoxNC)
+      chk = CheckBoxControl54
+      ctl = PanelControl49
       SyncCheckBoxState(chk, ctl, SurfacePlot.Legend.SLab(1).CustomLayout)
-      SetPanelControl49(CType(ctl, PanelNC))
-      SetCheckBoxControl54(CType(chk, CheckBoxNC))
-      chk = GetCheckBox19()
-      ctl = GetPanel16()
+      PanelControl49 = CType(ctl, PanelNC)
+      CheckBoxControl54 = CType(chk, CheckBoxNC)
+      chk = CheckBox19
+      ctl = Panel16
       SyncCheckBoxState(chk, ctl, SurfacePlot.Legend.SLab(1).CustomSize)
-      SetPanel16(CType(ctl, PanelNC))
-      SetCheckBox19(CType(chk, CheckBoxNC))
+      Panel16 = CType(ctl, PanelNC)
+      CheckBox19 = CType(chk, CheckBoxNC)
 
       ' Each spin box is bound to a fixed MarginInside or Margin index, and the indices are not in
       ' ascending order (0, 1, 3, 2). A block moved without its index shows another margin's
       ' value.
-      spin = GetSpin07()
+      spin = Spin07
       SetSpinBoxValue(spin, SurfacePlot.Legend.MarginInside(0))
-      SetSpin07(spin)
-      spin = GetSpin05()
+      Spin07 = spin
+      spin = Spin05
       SetSpinBoxValue(spin, SurfacePlot.Legend.MarginInside(1))
-      SetSpin05(spin)
-      spin = GetSpin06()
+      Spin05 = spin
+      spin = Spin06
       SetSpinBoxValue(spin, SurfacePlot.Legend.MarginInside(3))
-      SetSpin06(spin)
-      spin = GetSpin04()
+      Spin06 = spin
+      spin = Spin04
       SetSpinBoxValue(spin, SurfacePlot.Legend.MarginInside(2))
-      SetSpin04(spin)
-      spin = GetSpin08()
+      Spin04 = spin
+      spin = Spin08
       SetSpinBoxValue(spin, SurfacePlot.Legend.MarginInsideBetweenColumns)
-      SetSpin08(spin)
-      spin = GetSpin09()
+      Spin08 = spin
+      spin = Spin09
       SetSpinBoxValue(spin, SurfacePlot.Legend.MarginInsideBetweenSymText)
-      SetSpin09(spin)
-      spin = GetSpin02()
+      Spin09 = spin
+      spin = Spin02
       SetSpinBoxValue(spin, SurfacePlot.Legend.Margin(0))
-      SetSpin02(spin)
-      spin = GetSpin01()
+      Spin02 = spin
+      spin = Spin01
       SetSpinBoxValue(spin, SurfacePlot.Legend.Margin(1))
-      SetSpin01(spin)
+      Spin01 = spin
       spin = ZoomSpinBox()
       SetSpinBoxValue(spin, SurfacePlot.Legend.Margin(3))
-      SetZoomSpinBox(spin)
-      spin = GetSpin03()
+      ZoomSpinBox = spin
+      spin = Spin03
       SetSpinBoxValue(spin, SurfacePlot.Legend.Margin(2))
-      SetSpin03(spin)
+      Spin03 = spin
       ' Runs only after every legend check box, combo, text field and margin above has its stored
       ' value.
       ApplyLegendSettings()
 
       ' These four slot fields are cleared rather than loaded from SurfacePlot. The line list and
       ' the style of Line(1) are then filled after them.
-      txt = GetTextBoxSlot4()
+      txt = TextBoxSlot4
       SetTextBoxValue(0, txt, "")
-      SetTextBoxSlot4(txt)
-      txt = GetTextBoxSlot2()
+      TextBoxSlot4 = txt
+      txt = TextBoxSlot2
       SetTextBoxValue(0, txt, "")
-      SetTextBoxSlot2(txt)
-      txt = GetTextBoxSlot3()
+      TextBoxSlot2 = txt
+      txt = TextBoxSlot3
       SetTextBoxValue(0, txt, "")
-      SetTextBoxSlot3(txt)
-      txt = GetTextBoxSlot1()
+      TextBoxSlot3 = txt
+      txt = TextBoxSlot1
       SetTextBoxValue(0, txt, "")
-      SetTextBoxSlot1(txt)
+      TextBoxSlot1 = txt
       PopulateLineList(0)
-      split = GetSplitButtonSlot1()
+      split = SplitButtonSlot1
       InitLineGroupsSplitButton(split, SurfacePlot.Line(1).Line)
-      SetSplitButtonSlot1(split)
+      SplitButtonSlot1 = split
 
-      chk = GetCheckBox08()
+      chk = CheckBox08
       ctl = GetSplitButton6()
       SyncCheckBoxState(chk, ctl, SurfacePlot.Axis(2).GridMajor.Active)
-      SetSplitButton6(CType(ctl, SplitButton))
-      SetCheckBox08(CType(chk, CheckBoxNC))
-      chk = GetCheckBox09()
+      SplitButton6 = CType(ctl, SplitButton)
+      CheckBox08 = CType(chk, CheckBoxNC)
+      chk = CheckBox09
       ctl = GetSplitButton5()
       SyncCheckBoxState(chk, ctl, SurfacePlot.Axis(2).GridMinor.Active)
-      SetSplitButton5(CType(ctl, SplitButton))
-      SetCheckBox09(CType(chk, CheckBoxNC))
-      chk = GetCheckBox10()
+      SplitButton5 = CType(ctl, SplitButton)
+      CheckBox09 = CType(chk, CheckBoxNC)
+      chk = CheckBox10
       ctl = GetSplitButton4()
       SyncCheckBoxState(chk, ctl, SurfacePlot.Axis(0).GridMajor.Active)
-      SetSplitButton4(CType(ctl, SplitButton))
-      SetCheckBox10(CType(chk, CheckBoxNC))
-      chk = GetCheckBox11()
+      SplitButton4 = CType(ctl, SplitButton)
+      CheckBox10 = CType(chk, CheckBoxNC)
+      chk = CheckBox11
       ctl = GetSplitButton3()
       SyncCheckBoxState(chk, ctl, SurfacePlot.Axis(0).GridMinor.Active)
-      SetSplitButton3(CType(ctl, SplitButton))
-      SetCheckBox11(CType(chk, CheckBoxNC))
-      chk = GetCheckBox02()
-      ctl = GetAxis4GridMajorSplitButton()
+      SplitButton3 = CType(ctl, SplitButton)
+      CheckBox11 = CType(chk, CheckBoxNC)
+      chk = CheckBox02
+      ctl = Axis4GridMajorSplitButton
       SyncCheckBoxState(chk, ctl, SurfacePlot.Axis(4).GridMajor.Active)
-      SetAxis4GridMajorSplitButton(CType(ctl, SplitButton))
-      SetCheckBox023(CType(chk, CheckBoxNC))
-      chk = GetAxis4GridMinorCheckBox()
-      ctl = GetAxis4GridMinorSplitButton()
+      Axis4GridMajorSplitButton = CType(ctl, SplitButton)
+      CheckBox02 = CType(chk, CheckBoxNC)
+      chk = Axis4GridMinorCheckBox
+      ctl = Axis4GridMinorSplitButton
       SyncCheckBoxState(chk, ctl, SurfacePlot.Axis(4).GridMinor.Active)
-      SetAxis4GridMinorSplitButton(CType(ctl, SplitButton))
-      SetCheckBox013(CType(chk, CheckBoxNC))
+      Axis4GridMinorSplitButton = CType(ctl, SplitButton)
+      Axis4GridMinorCheckBox = CType(chk, CheckBoxNC)
       split = GetSplitButton4()
       InitLineGroupsSplitButton(split, SurfacePlot.Axis(0).GridMajor.Line)
-      SetSplitButton4(split)
+      SplitButton4 = split
       split = GetSplitButton3()
       InitLineGroupsSplitButton(split, SurfacePlot.Axis(0).GridMinor.Line)
-      SetSplitButton3(split)
+      SplitButton3 = split
       split = GetSplitButton6()
       InitLineGroupsSplitButton(split, SurfacePlot.Axis(2).GridMajor.Line)
-      SetSplitButton6(split)
+      SplitButton6 = split
       split = GetSplitButton5()
       InitLineGroupsSplitButton(split, SurfacePlot.Axis(2).GridMinor.Line)
-      SetSplitButton5(split)
-      split = GetAxis4GridMajorSplitButton()
+      SplitButton5 = split
+      split = Axis4GridMajorSplitButton
       InitLineGroupsSplitButton(split, SurfacePlot.Axis(4).GridMajor.Line)
-      SetAxis4GridMajorSplitButton(split)
-      split = GetAxis4GridMinorSplitButton()
+      Axis4GridMajorSplitButton = split
+      split = Axis4GridMinorSplitButton
       InitLineGroupsSplitButton(split, SurfacePlot.Axis(4).GridMinor.Line)
-      SetAxis4GridMinorSplitButton(split)
+      Axis4GridMinorSplitButton = split
 
       ' Only PlotWidth 1 collapses the side panel; 0 and any other value leave it open.
       Dim collapsed As Boolean = GlobalSettings.PlotWidth = 1
       btn = GetButton102()
-      Dim sidePanel As Panel = GetPanelCurved01()
+      Dim sidePanel As Panel = PanelCurved01
       Dim mainPanel As Panel = ContentPanel()
-      Dim splitter As SplitContainer = GetSplitContainer01()
+      Dim splitter As SplitContainer = SplitContainer01
       ChartHelpers.TogglePanelCollapse(collapsed, btn, sidePanel, mainPanel, splitter)
-      SetSplitContainer01(splitter)
-      SetContentPanel(CType(mainPanel, PanelNC))
-      SetPanelCurved01(CType(sidePanel, PanelCurvedNC))
-      SetInputButton(CType(btn, ButtonNC))
+      SplitContainer01 = splitter
+      ContentPanel = CType(mainPanel, PanelNC)
+      PanelCurved01 = CType(sidePanel, PanelCurvedNC)
+      Button102 = CType(btn, ButtonNC)
       ' The icon test is separate from the collapse test above. PlotWidth 0 gets the expand image,
       ' and every other value, including 1, gets the collapse image. The button is read again
       ' through GetButton102 after being handed to SetInputButton.
@@ -1100,184 +1100,184 @@ Partial Class SurfacePlot3DFrm
             GetButton102().Image = ImageFactory.GetImage(ImageResources.Panel_Collapse_Dark, 1.0, True)
       End Select
 
-      chk = GetCheckBox182()
-      ctl = GetPanel09()
+      chk = CheckBox182
+      ctl = Panel09
       SyncCheckBoxState(chk, ctl, SurfacePlot.Wall(5).Visible)
-      SetPanel013(CType(ctl, PanelNC))
-      SetCheckBox192(CType(chk, CheckBoxNC))
-      chk = GetCheckBox16()
-      ctl = GetPanel08()
+      Panel09 = CType(ctl, PanelNC)
+      CheckBox182 = CType(chk, CheckBoxNC)
+      chk = CheckBox16
+      ctl = Panel08
       SyncCheckBoxState(chk, ctl, SurfacePlot.Wall(4).Visible)
-      SetPanel08(CType(ctl, PanelNC))
-      SetCheckBox172(CType(chk, CheckBoxNC))
-      chk = GetCheckBox05()
-      ctl = GetPanel062()
+      Panel08 = CType(ctl, PanelNC)
+      CheckBox16 = CType(chk, CheckBoxNC)
+      chk = CheckBox05
+      ctl = Panel062
       SyncCheckBoxState(chk, ctl, SurfacePlot.Wall(0).Visible)
-      SetPanel062(CType(ctl, PanelNC))
-      SetCheckBox052(CType(chk, CheckBoxNC))
-      chk = GetCheckBox062()
-      ctl = GetPanel052()
+      Panel062 = CType(ctl, PanelNC)
+      CheckBox05 = CType(chk, CheckBoxNC)
+      chk = CheckBox062
+      ctl = Panel052
       SyncCheckBoxState(chk, ctl, SurfacePlot.Wall(1).Visible)
-      SetPanel052(CType(ctl, PanelNC))
-      SetCheckBox062(CType(chk, CheckBoxNC))
-      chk = GetCheckBox033()
-      ctl = GetPanel03()
+      Panel052 = CType(ctl, PanelNC)
+      CheckBox062 = CType(chk, CheckBoxNC)
+      chk = CheckBox033
+      ctl = Panel03
       SyncCheckBoxState(chk, ctl, SurfacePlot.Wall(2).Visible)
-      SetPanel034(CType(ctl, PanelNC))
-      SetCheckBox032(CType(chk, CheckBoxNC))
-      chk = GetCheckBox04()
-      ctl = GetPanel025()
+      Panel03 = CType(ctl, PanelNC)
+      CheckBox033 = CType(chk, CheckBoxNC)
+      chk = CheckBox04
+      ctl = Panel025
       SyncCheckBoxState(chk, ctl, SurfacePlot.Wall(3).Visible)
-      SetPanel023(CType(ctl, PanelNC))
-      SetCheckBox04(CType(chk, CheckBoxNC))
+      Panel025 = CType(ctl, PanelNC)
+      CheckBox04 = CType(chk, CheckBoxNC)
 
       ' Walls are loaded in the order 5, 4, 0, 1, 2, 3 in every group below. Each control is bound
       ' to one fixed wall index, so moving a block keeps its value only if the index moves with
       ' it.
       split = GetSplitButton12()
       InitLineGroupsSplitButton(split, SurfacePlot.Wall(5).LineGroups)
-      SetSplitButton13(split)
+      SplitButton12 = split
       split = GetSplitButton10()
       InitLineGroupsSplitButton(split, SurfacePlot.Wall(4).LineGroups)
-      SetSplitButton10(split)
+      SplitButton10 = split
       split = GetSplitButton08()
       InitLineGroupsSplitButton(split, SurfacePlot.Wall(0).LineGroups)
-      SetSplitButton08(split)
+      SplitButton08 = split
       split = GetSplitButton06()
       InitLineGroupsSplitButton(split, SurfacePlot.Wall(1).LineGroups)
-      SetSplitButton06(split)
+      SplitButton06 = split
       split = GetSplitButton04()
       InitLineGroupsSplitButton(split, SurfacePlot.Wall(2).LineGroups)
-      SetSplitButton04(split)
+      SplitButton04 = split
       split = GetSplitButton02()
       InitLineGroupsSplitButton(split, SurfacePlot.Wall(3).LineGroups)
-      SetSplitButton02(split)
-      split = GetSplitButton082()
+      SplitButton02 = split
+      split = SplitButton082
       InitFillSplitButton(split, SurfacePlot.Wall(5).FillFormat.Fill)
-      SetSplitButton09(split)
-      split = GetSplitButton09()
+      SplitButton082 = split
+      split = SplitButton09
       InitFillSplitButton(split, SurfacePlot.Wall(4).FillFormat.Fill)
-      SetSplitButton092(split)
-      split = GetSplitButton07()
+      SplitButton09 = split
+      split = SplitButton07
       InitFillSplitButton(split, SurfacePlot.Wall(0).FillFormat.Fill)
-      SetSplitButton07(split)
-      split = GetSplitButton05()
+      SplitButton07 = split
+      split = SplitButton05
       InitFillSplitButton(split, SurfacePlot.Wall(1).FillFormat.Fill)
-      SetSplitButton05(split)
-      split = GetSplitButton03()
+      SplitButton05 = split
+      split = SplitButton03
       InitFillSplitButton(split, SurfacePlot.Wall(2).FillFormat.Fill)
-      SetSplitButton03(split)
-      split = GetSplitButton01()
+      SplitButton03 = split
+      split = SplitButton01
       InitFillSplitButton(split, SurfacePlot.Wall(3).FillFormat.Fill)
-      SetSplitButton01(split)
+      SplitButton01 = split
       ' Each wall has two transparencies, Wall(n).Transparency here and
       ' Wall(n).FillFormat.Transparency below. They are loaded into different spin boxes and must
       ' not be swapped.
-      spin = GetSpinBox22()
+      spin = SpinBox22
       SetSpinBoxValue(spin, SurfacePlot.Wall(5).Transparency)
-      SetSpinBox23(spin)
-      spin = GetSpinBox32()
+      SpinBox22 = spin
+      spin = SpinBox32
       SetSpinBoxValue(spin, SurfacePlot.Wall(4).Transparency)
-      SetSpinBox33(spin)
-      spin = GetSpinBox30()
+      SpinBox32 = spin
+      spin = SpinBox30
       SetSpinBoxValue(spin, SurfacePlot.Wall(0).Transparency)
-      SetSpinBox31(spin)
-      spin = GetSpinBox28()
+      SpinBox30 = spin
+      spin = SpinBox28
       SetSpinBoxValue(spin, SurfacePlot.Wall(1).Transparency)
-      SetSpinBox29(spin)
-      spin = GetSpinBox26()
+      SpinBox28 = spin
+      spin = SpinBox26
       SetSpinBoxValue(spin, SurfacePlot.Wall(2).Transparency)
-      SetSpinBox27(spin)
-      spin = GetSpinBox24()
+      SpinBox26 = spin
+      spin = SpinBox24
       SetSpinBoxValue(spin, SurfacePlot.Wall(3).Transparency)
-      SetSpinBox25(spin)
-      spin = GetSpinBox04()
+      SpinBox24 = spin
+      spin = SpinBox04
       SetSpinBoxValue(spin, SurfacePlot.Wall(5).FillFormat.Transparency)
-      SetSpinBox05(spin)
-      spin = GetSpinBox05()
+      SpinBox04 = spin
+      spin = SpinBox05
       SetSpinBoxValue(spin, SurfacePlot.Wall(4).FillFormat.Transparency)
-      SetSpinBox053(spin)
-      spin = GetSpinBox043()
+      SpinBox05 = spin
+      spin = SpinBox043
       SetSpinBoxValue(spin, SurfacePlot.Wall(0).FillFormat.Transparency)
-      SetSpinBox042(spin)
-      spin = GetSpinBox03()
+      SpinBox043 = spin
+      spin = SpinBox03
       SetSpinBoxValue(spin, SurfacePlot.Wall(1).FillFormat.Transparency)
-      SetSpinBox03(spin)
-      spin = GetSpinBox022()
+      SpinBox03 = spin
+      spin = SpinBox022
       SetSpinBoxValue(spin, SurfacePlot.Wall(2).FillFormat.Transparency)
-      SetSpinBox02(spin)
-      spin = GetSpinBox01()
+      SpinBox022 = spin
+      spin = SpinBox01
       SetSpinBoxValue(spin, SurfacePlot.Wall(3).FillFormat.Transparency)
-      SetSpinBox01(spin)
+      SpinBox01 = spin
 
       Dim lightingItems As String = StringTable.ReadString(80274)
-      combo2 = GetComboBox42()
+      combo2 = ComboBox42
       ' The lighting combo index is the numeric value of LightingScheme, so the enum and the item
       ' list must keep the same order.
       SetComboSelectedIndex(combo2, lightingItems, CInt(SurfacePlot.LightingScheme))
-      SetComboBox43(combo2)
-      chk = GetCheckBox44()
+      ComboBox42 = combo2
+      chk = CheckBox44
       ' The custom light colour check box is paired with the same split button that is filled with
       ' CustomLightColor two lines below. The button is therefore stored twice, once after the
       ' sync and once after the fill.
-      ctl = GetSplitButton36()
+      ctl = SplitButton36
       SyncCheckBoxState(chk, ctl, SurfacePlot.UseCustomLightColor)
-      SetSplitButton37(CType(ctl, SplitButton))
-      SetCheckBox45(CType(chk, CheckBoxNC))
-      split = GetSplitButton36()
+      SplitButton36 = CType(ctl, SplitButton)
+      CheckBox44 = CType(chk, CheckBoxNC)
+      split = SplitButton36
       InitFillSplitButton(split, SurfacePlot.CustomLightColor)
-      SetSplitButton37(split)
+      SplitButton36 = split
 
       ' Fill strips 0, 1 and 2 each have a visibility check box, a fill split button and a
       ' transparency spin box, loaded in that order.
-      chk = GetCheckBox50()
-      ctl = GetPanel54()
+      chk = CheckBox50
+      ctl = Panel54
       SyncCheckBoxState(chk, ctl, SurfacePlot.FillStrip(0).Visible)
-      SetPanel55(CType(ctl, PanelNC))
-      SetCheckBox51(CType(chk, CheckBoxNC))
-      chk = GetCheckBox52()
-      ctl = GetPanel68()
+      Panel54 = CType(ctl, PanelNC)
+      CheckBox50 = CType(chk, CheckBoxNC)
+      chk = CheckBox52
+      ctl = Panel68
       SyncCheckBoxState(chk, ctl, SurfacePlot.FillStrip(1).Visible)
-      SetPanel69(CType(ctl, PanelNC))
-      SetCheckBox532(CType(chk, CheckBoxNC))
-      chk = GetCheckBox46()
-      ctl = GetPanel60()
+      Panel68 = CType(ctl, PanelNC)
+      CheckBox52 = CType(chk, CheckBoxNC)
+      chk = CheckBox46
+      ctl = Panel60
       SyncCheckBoxState(chk, ctl, SurfacePlot.FillStrip(2).Visible)
-      SetPanel61(CType(ctl, PanelNC))
-      SetCheckBox47(CType(chk, CheckBoxNC))
-      split = GetSplitButton48()
+      Panel60 = CType(ctl, PanelNC)
+      CheckBox46 = CType(chk, CheckBoxNC)
+      split = SplitButton48
       InitFillSplitButton(split, SurfacePlot.FillStrip(0).FillFormat.Fill)
-      SetSplitButton49(split)
-      split = GetSplitButton70()
+      SplitButton48 = split
+      split = SplitButton70
       InitFillSplitButton(split, SurfacePlot.FillStrip(1).FillFormat.Fill)
-      SetSplitButton71(split)
-      split = GetSplitButton62()
+      SplitButton70 = split
+      split = SplitButton62
       InitFillSplitButton(split, SurfacePlot.FillStrip(2).FillFormat.Fill)
-      SetSplitButton63(split)
-      spin = GetSpinBox58()
+      SplitButton62 = split
+      spin = SpinBox58
       SetSpinBoxValue(spin, SurfacePlot.FillStrip(0).FillFormat.Transparency)
-      SetSpinBox59(spin)
-      spin = GetSpinBox74()
+      SpinBox58 = spin
+      spin = SpinBox74
       SetSpinBoxValue(spin, SurfacePlot.FillStrip(1).FillFormat.Transparency)
-      SetSpinBox75(spin)
-      spin = GetSpinBox66()
+      SpinBox74 = spin
+      spin = SpinBox66
       SetSpinBoxValue(spin, SurfacePlot.FillStrip(2).FillFormat.Transparency)
-      SetSpinBox67(spin)
+      SpinBox66 = spin
       ' Runs after the walls, lighting and fill strips have all been loaded into their controls.
       ApplyLayout3DSettings()
 
-      btn = GetButton042()
+      btn = Button042
       WireButtonClick(btn)
-      SetButton04(CType(btn, ButtonNC))
-      btn = GetButton01()
+      Button042 = CType(btn, ButtonNC)
+      btn = Button01
       WireButtonClick(btn)
-      SetButton01(CType(btn, ButtonNC))
-      btn = GetButton022()
+      Button01 = CType(btn, ButtonNC)
+      btn = Button022
       WireButtonClick(btn)
-      SetButton023(CType(btn, ButtonNC))
-      btn = GetButton033()
+      Button022 = CType(btn, ButtonNC)
+      btn = Button033
       WireButtonClick(btn)
-      SetButton033(CType(btn, ButtonNC))
+      Button033 = CType(btn, ButtonNC)
       ' Only axes 0, 1 and 2 get ApplyAxisScale here. UpdateAxisOptions runs last, after every
       ' axis control has been filled.
       ApplyAxisScale(0)

@@ -10,25 +10,25 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         ' SurfacePlot must be assigned first.
         Dim spinBox As SpinBoxNC = GetSpinBox042()
         SetSpinBoxValue(spinBox, SurfacePlot.Layout3D.HorizontalSize)
-        SetSpinBox04(spinBox)
+        SpinBox042 = spinBox
 
         spinBox = GetSpinBox108()
         SetSpinBoxValue(spinBox, SurfacePlot.Layout3D.VerticalSize)
-        SetSpinBox013(spinBox)
+        SpinBox108 = spinBox
 
         spinBox = GetSpinBox02()
         SetSpinBoxValue(spinBox, SurfacePlot.Layout3D.DepthSize)
-        SetSpinBox022(spinBox)
+        SpinBox02 = spinBox
 
         spinBox = GetSpinBox032()
         SetSpinBoxValue(spinBox, SurfacePlot.Layout3D.CameraDistance)
-        SetSpinBox032(spinBox)
+        SpinBox032 = spinBox
 
         spinBox = GetSpinBox052()
         SetSpinBoxValue(spinBox, SurfacePlot.Layout3D.VerticalElevation)
-        SetSpinBox052(spinBox)
+        SpinBox052 = spinBox
 
-        Dim checkBox As System.Windows.Forms.CheckBox = GetCheckBox01()
+        Dim checkBox As System.Windows.Forms.CheckBox = CheckBox01
         ' The value is written back to Layout3D.Surface after SyncCheckBoxState, so whatever that
         ' call leaves in surfaceValue is what the layout keeps.
         Dim surfaceValue As Integer = CInt(SurfacePlot.Layout3D.Surface)
@@ -36,19 +36,19 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         SurfacePlot.Layout3D.Surface = CType(surfaceValue, Enums._YesNo)
         ' Casting through Object throws InvalidCastException if this check box is not a
         ' CheckBoxNC.
-        SetCheckBox014(CType(CObj(checkBox), CheckBoxNC))
+        CheckBox014 = CType(CObj(checkBox), CheckBoxNC)
 
         spinBox = GetSpinBox08()
         SetSpinBoxValue(spinBox, SurfacePlot.Layout3D.SurfaceSize)
-        SetSpinBox08(spinBox)
+        SpinBox08 = spinBox
 
         spinBox = GetSpinBox06()
         SetSpinBoxValue(spinBox, SurfacePlot.Layout3D.HorizontalGap)
-        SetSpinBox06(spinBox)
+        SpinBox06 = spinBox
 
         spinBox = GetSpinBox07()
         SetSpinBoxValue(spinBox, SurfacePlot.Layout3D.VerticalGap)
-        SetSpinBox07(spinBox)
+        SpinBox07 = spinBox
 
         ' Runs only after every control holds its stored value.
         SyncLayoutRadios()

@@ -17,19 +17,19 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 
     Dim enableOption As Boolean
     ' Enable the dependent controls when the box is unchecked
-    Dim enableMain As Boolean = Not GetCheckBox01().Checked
+    Dim enableMain As Boolean = Not CheckBox01.Checked
 
-    GetLabel023().Enabled = enableMain
+    Label023.Enabled = enableMain
     GetSpinBox052().Enabled = enableMain
-    GetLabel012().Enabled = enableMain
+    Label012.Enabled = enableMain
 
     ' Enable the dependent controls when the option is selected
     enableOption = GetRadio02().Checked
-    GetLabel98().Enabled = enableOption
+    Label98.Enabled = enableOption
     GetSpinBox032().Enabled = enableOption
-    GetLabel053().Enabled = enableOption
+    Label053.Enabled = enableOption
     GetSpinBox08().Enabled = enableOption
-    GetLabel072().Enabled = enableOption
+    Label072.Enabled = enableOption
   End Sub
 
 #End Region
@@ -109,39 +109,39 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 
     ' Set field appearance with regard to flags: if active ticks are not found disable button
     If _majorTicksAxis23 = 0 Then
-      GetButtonC().Enabled = False
+      ButtonC.Enabled = False
     Else
-      GetButtonC().Enabled = True
+      ButtonC.Enabled = True
     End If
 
     If _majorTicksAxis01 = 0 Then
-      GetButtonD().Enabled = False
+      ButtonD.Enabled = False
     Else
-      GetButtonD().Enabled = True
+      ButtonD.Enabled = True
     End If
 
     If _majorTicksAxis4 = 0 Then
-      GetVerticalMajorButton().Enabled = False
+      VerticalMajorButton.Enabled = False
     Else
-      GetVerticalMajorButton().Enabled = True
+      VerticalMajorButton.Enabled = True
     End If
 
     If _minorTicksAxis23 = 0 Then
-      GetButtonG().Enabled = False
+      ButtonG.Enabled = False
     Else
-      GetButtonG().Enabled = True
+      ButtonG.Enabled = True
     End If
 
     If _minorTicksAxis01 = 0 Then
-      GetButton014().Enabled = False
+      Button014.Enabled = False
     Else
-      GetButton014().Enabled = True
+      Button014.Enabled = True
     End If
 
     If _minorTicksAxis4 = 0 Then
-      GetVerticalMinorButton().Enabled = False
+      VerticalMinorButton.Enabled = False
     Else
-      GetVerticalMinorButton().Enabled = True
+      VerticalMinorButton.Enabled = True
     End If
 
   End Sub

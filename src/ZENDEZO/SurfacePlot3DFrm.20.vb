@@ -52,7 +52,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
                 ' The chart is rendered into the control taken from ChartControl() and then handed
                 ' back with SetChartControl.
                 Reporting.SurfacePlotBuilder.RenderChart(SurfacePlot, InputModel, NChartCtrl, Reporting.GlobalSettings.ShowYAxis)
-                SetChartControl(NChartCtrl)
+                ChartControl = NChartCtrl
             End If
 
             ' The meta screen is only updated when this form is not minimized and LegendColumns is
@@ -398,14 +398,14 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
     Private Sub OnEnableClicked(sender As Object, e As System.EventArgs)
         Dim btn As Button = GetButton102()
         Reporting.ChartHelpers.ApplyToggleButtonStyle(True, btn)
-        SetInputButton(CType(btn, RenlevoControls.ButtonNC))
+        Button102 = CType(btn, RenlevoControls.ButtonNC)
     End Sub
 
     ' Handles the restore button
     Private Sub OnDisableClicked(sender As Object, e As System.EventArgs)
         Dim btn As Button = GetButton102()
         Reporting.ChartHelpers.ApplyToggleButtonStyle(False, btn)
-        SetInputButton(CType(btn, RenlevoControls.ButtonNC))
+        Button102 = CType(btn, RenlevoControls.ButtonNC)
     End Sub
 
     'Handles the mouse down collapse (left arrow)
@@ -416,14 +416,14 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
             ' after the toggle.
             Dim IsLeft As Boolean = Reporting.GlobalSettings.PlotWidth = 0
             Dim btn As Button = GetButton102()
-            Dim curvedPnl As Panel = GetPanelCurved01()
+            Dim curvedPnl As Panel = PanelCurved01
             Dim contentPnl As Panel = ContentPanel()
-            Dim splitter As SplitContainer = GetSplitContainer01()
+            Dim splitter As SplitContainer = SplitContainer01
             Reporting.ChartHelpers.TogglePanelCollapse(IsLeft, btn, curvedPnl, contentPnl, splitter)
-            SetSplitContainer01(splitter)
-            SetContentPanel(CType(contentPnl, RenlevoControls.PanelNC))
-            SetPanelCurved01(CType(curvedPnl, RenlevoControls.PanelCurvedNC))
-            SetInputButton(CType(btn, RenlevoControls.ButtonNC))
+            SplitContainer01 = splitter
+            ContentPanel = CType(contentPnl, RenlevoControls.PanelNC)
+            PanelCurved01 = CType(curvedPnl, RenlevoControls.PanelCurvedNC)
+            Button102 = CType(btn, RenlevoControls.ButtonNC)
 
         End If
     End Sub

@@ -28,7 +28,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         AppHost.Forms.GetMetaDisplay3DForm().DisplayHeight = SurfacePlot.PlotHeight
         ' The display's mode box mirrors CheckBox034, the same box RedrawPlot reads to show
         ' labels.
-        CType(AppHost.Forms.GetMetaDisplay3DForm().ModeCheckBox, CheckBox).Checked = CType(GetCheckBox034(), CheckBox).Checked
+        CType(AppHost.Forms.GetMetaDisplay3DForm().ModeCheckBox, CheckBox).Checked = CType(CheckBox034, CheckBox).Checked
     End Sub
 
     Private Sub TriggerButtonClick(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -43,11 +43,11 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 
         Dim Chart As Nevron.Chart.WinForm.NChartControl = ChartControl()
         ChartBuilder.FitChartToContent(SurfacePlot.PlotData, SurfacePlot.Legend, SurfacePlot.PlotWidth, SurfacePlot.PlotHeight, Chart, True)
-        SetChartControl(Chart)
-        Dim ShowLabels As Boolean = CType(GetCheckBox034(), CheckBox).Checked
+        ChartControl = Chart
+        Dim ShowLabels As Boolean = CType(CheckBox034, CheckBox).Checked
         Chart = ChartControl()
         ChartHelpers.ApplyChartDock(ShowLabels, Chart, True, 0)
-        SetChartControl(Chart)
+        ChartControl = Chart
     End Sub
 
     Private Sub HandleMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
@@ -70,7 +70,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         Dim Element As Nevron.Chart.ChartElement = ChartControl().HitTest(e.X, e.Y).ChartElement
         Dim Chart As Nevron.Chart.WinForm.NChartControl = ChartControl()
         ChartBuilder.SetCursorForElement(Element, Chart)
-        SetChartControl(Chart)
+        ChartControl = Chart
     End Sub
 
     Public Sub UpdateOrientationControls()
@@ -111,30 +111,30 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         CType(GetComboBox082(), ComboBox).Text = StringTable.ReadString(350196)
         CType(GetComboBox84(), ComboBox).Text = StringTable.ReadString(350196)
 
-        CType(GetCheckBox24(), CheckBox).Checked = False
-        CType(GetCheckBox7(), CheckBox).Checked = False
-        CType(GetCheckBox4(), CheckBox).Checked = False
-        CType(GetCheckBox26(), CheckBox).Checked = False
-        CType(GetCheckBox6(), CheckBox).Checked = False
+        CType(CheckBox24, CheckBox).Checked = False
+        CType(CheckBox7, CheckBox).Checked = False
+        CType(CheckBox4, CheckBox).Checked = False
+        CType(CheckBox26, CheckBox).Checked = False
+        CType(CheckBox6, CheckBox).Checked = False
 
         CType(GetComboBox05(), ComboBox).Text = StringTable.ReadString(350196)
         CType(GetComboBox88(), ComboBox).Text = StringTable.ReadString(350196)
 
-        CType(GetCheckBox15(), CheckBox).Checked = False
-        CType(GetCheckBox132(), CheckBox).Checked = False
-        CType(GetCheckBox17(), CheckBox).Checked = False
-        CType(GetCheckBox21(), CheckBox).Checked = False
-        CType(GetCheckBox192(), CheckBox).Checked = False
+        CType(CheckBox15, CheckBox).Checked = False
+        CType(CheckBox132, CheckBox).Checked = False
+        CType(CheckBox17, CheckBox).Checked = False
+        CType(CheckBox21, CheckBox).Checked = False
+        CType(CheckBox192, CheckBox).Checked = False
 
-        CType(GetDecimalsComboBox(), ComboBox).Text = StringTable.ReadString(350196)
+        CType(DecimalsComboBox, ComboBox).Text = StringTable.ReadString(350196)
         CType(GetComboBox78(), ComboBox).Text = StringTable.ReadString(350196)
 
-        CType(GetCheckBox182(), CheckBox).Checked = False
-        CType(GetCheckBox16(), CheckBox).Checked = False
-        CType(GetCheckBox05(), CheckBox).Checked = False
-        CType(GetCheckBox062(), CheckBox).Checked = False
-        CType(GetCheckBox033(), CheckBox).Checked = False
-        CType(GetCheckBox04(), CheckBox).Checked = False
+        CType(CheckBox182, CheckBox).Checked = False
+        CType(CheckBox16, CheckBox).Checked = False
+        CType(CheckBox05, CheckBox).Checked = False
+        CType(CheckBox062, CheckBox).Checked = False
+        CType(CheckBox033, CheckBox).Checked = False
+        CType(CheckBox04, CheckBox).Checked = False
 
         _initialized = True
         If SettingGroupValueChanged = True Then RefreshPlot(False)
@@ -147,32 +147,32 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         CType(GetComboBox082(), ComboBox).Text = StringTable.ReadString(83264)
         CType(GetComboBox84(), ComboBox).Text = StringTable.ReadString(83264)
 
-        CType(GetCheckBox24(), CheckBox).Checked = False
-        CType(GetCheckBox7(), CheckBox).Checked = False
-        CType(GetCheckBox4(), CheckBox).Checked = False
-        CType(GetCheckBox26(), CheckBox).Checked = False
-        CType(GetCheckBox6(), CheckBox).Checked = False
+        CType(CheckBox24, CheckBox).Checked = False
+        CType(CheckBox7, CheckBox).Checked = False
+        CType(CheckBox4, CheckBox).Checked = False
+        CType(CheckBox26, CheckBox).Checked = False
+        CType(CheckBox6, CheckBox).Checked = False
 
         CType(GetComboBox05(), ComboBox).Text = StringTable.ReadString(83264)
         CType(GetComboBox88(), ComboBox).Text = StringTable.ReadString(83264)
 
-        CType(GetCheckBox15(), CheckBox).Checked = False
-        CType(GetCheckBox132(), CheckBox).Checked = False
-        CType(GetCheckBox17(), CheckBox).Checked = False
-        CType(GetCheckBox21(), CheckBox).Checked = False
-        CType(GetCheckBox192(), CheckBox).Checked = False
+        CType(CheckBox15, CheckBox).Checked = False
+        CType(CheckBox132, CheckBox).Checked = False
+        CType(CheckBox17, CheckBox).Checked = False
+        CType(CheckBox21, CheckBox).Checked = False
+        CType(CheckBox192, CheckBox).Checked = False
 
         ' Unlike the plain reset, the defaults give the decimals box its own string and tick
         ' CheckBox182, CheckBox05 and CheckBox033.
-        CType(GetDecimalsComboBox(), ComboBox).Text = StringTable.ReadString(83279)
+        CType(DecimalsComboBox, ComboBox).Text = StringTable.ReadString(83279)
         CType(GetComboBox78(), ComboBox).Text = StringTable.ReadString(83264)
 
-        CType(GetCheckBox182(), CheckBox).Checked = True
-        CType(GetCheckBox16(), CheckBox).Checked = False
-        CType(GetCheckBox05(), CheckBox).Checked = True
-        CType(GetCheckBox062(), CheckBox).Checked = False
-        CType(GetCheckBox033(), CheckBox).Checked = True
-        CType(GetCheckBox04(), CheckBox).Checked = False
+        CType(CheckBox182, CheckBox).Checked = True
+        CType(CheckBox16, CheckBox).Checked = False
+        CType(CheckBox05, CheckBox).Checked = True
+        CType(CheckBox062, CheckBox).Checked = False
+        CType(CheckBox033, CheckBox).Checked = True
+        CType(CheckBox04, CheckBox).Checked = False
 
         _initialized = True
         If SettingGroupValueChanged = True Then RefreshPlot(False)

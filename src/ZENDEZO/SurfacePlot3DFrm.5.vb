@@ -56,7 +56,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 
         Cursor.Current = Cursors.WaitCursor
 
-        GetCheckBox034.Checked = GlobalSettings.ShowYAxis
+        CheckBox034.Checked = GlobalSettings.ShowYAxis
         RunButton.Visible = (GlobalSettings.CurrentProjectInfo.VersionType = Licensing.myLicense.Test)
         Select Case InputModel.SPL.GraphicsInitType
             Case 1
@@ -119,7 +119,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         ImageFactory.SetForm(Me, True)
         InitializeSurfaceControls()
         Me.BackColor = GlobalSettings.DefaultBorder.ContentBackColor
-        ImageFactory.SetSplitterDistance(Me, 1100, 790, 618, 790, GetSplitContainer01.SplitterDistance, ImageFactory.ScaleX(450))
+        ImageFactory.SetSplitterDistance(Me, 1100, 790, 618, 790, SplitContainer01.SplitterDistance, ImageFactory.ScaleX(450))
         If Not _eventsEnabled Then
             _splitterDistanceValue = ImageFactory.ScaleX(605)
             _savedSplitterDistance = _splitterDistanceValue
@@ -127,14 +127,14 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
             SideSplitter.SplitterDistance = ImageFactory.ScaleX(117)
             MainSplitter.IsSplitterFixed = False
             SideSplitter.IsSplitterFixed = True
-            GetSplitContainer01.IsSplitterFixed = False
-            GetSplitContainer01.Panel1MinSize = GlobalSettings.DefaultUpdateCheckDays
-            GetSplitContainer01.Panel2MinSize = 0
+            SplitContainer01.IsSplitterFixed = False
+            SplitContainer01.Panel1MinSize = GlobalSettings.DefaultUpdateCheckDays
+            SplitContainer01.Panel2MinSize = 0
             If GlobalSettings.CurrentUserInfo.ConstrainSize Then
                 ' The top position gets one extra pixel after scaling.
                 rectangleShape1.Location = New System.Drawing.Point(ImageFactory.ScaleX(rectangleShape1.Left), ImageFactory.Get(rectangleShape1.Top) + 1)
                 rectangleShape1.Size = New System.Drawing.Size(ImageFactory.ScaleX(rectangleShape1.Width), ImageFactory.Get(rectangleShape1.Height))
-                ImageFactory.SetHeightPlotArea(Me, GetComboBox06.Height + 2)
+                ImageFactory.SetHeightPlotArea(Me, ComboBox06.Height + 2)
             End If
         End If
         _eventsEnabled = True
@@ -150,7 +150,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         ' The companion display is filled and shown only when LegendColumns is exactly 1.
         If GlobalSettings.LegendColumns = 1 Then
             ChartBuilder.FitChartToContent(SurfacePlot.PD, SurfacePlot.Legend, SurfacePlot.PlotWidth, SurfacePlot.PlotHeight, AppHost.Forms.GetMetaDisplay3DForm.ChartView, True)
-            ChartHelpers.ApplyChartDock(GetCheckBox034.Checked, AppHost.Forms.GetMetaDisplay3DForm.ChartView, False, 0)
+            ChartHelpers.ApplyChartDock(CheckBox034.Checked, AppHost.Forms.GetMetaDisplay3DForm.ChartView, False, 0)
             AppHost.Forms.GetMetaDisplay3DForm._formType = FormType
             AppHost.Forms.GetMetaDisplay3DForm.CurrentView = SurfacePlot.Layout3D.Clone
             ChartHelpers.ShowAndRestoreForm(AppHost.Forms.GetMetaDisplay3DForm)
@@ -169,7 +169,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         TV = GlobalSettings.LegendColumns
         AppHost.Forms.GetMetaDisplay3DForm.Close()
         GlobalSettings.LegendColumns = TV
-        ImageFactory.SetIniVals(Me, CStr(GetSplitContainer01.SplitterDistance))
+        ImageFactory.SetIniVals(Me, CStr(SplitContainer01.SplitterDistance))
         ImageFactory.SaveMenuState(ImageFactory.GridArea.Default2, StringTable.ReadString(47435), StringTable.ReadString(76553), CStr(GlobalSettings.LegendColumns), True)
         _isBusy = True
 

@@ -14,9 +14,9 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 		If Not _isDirty Then
 			Call ChartHelpers.SetSplitPanelCollapse(_savedSplitterDistance, MainSplitter)
 		End If
-		container = GetSplitContainer01()
+		container = SplitContainer01
 		Call ChartHelpers.UpdateSplitFixedPanel(container)
-		Call SetSplitContainer01(container)
+		SplitContainer01 = container
 	End Sub
 
 	Private Sub ShowGraphicsInfo(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown

@@ -15,56 +15,56 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         If _eventsEnabled Then
             Dim ICtl As String = CType(d, ComboBox).Name
 
-            If ICtl = GetComboBox07().Name Then
-                SurfacePlot.Axis(0).Label.Text = GetComboBox07().Text
-            ElseIf ICtl = GetComboBox2().Name Then
-                SurfacePlot.Axis(1).Label.Text = GetComboBox2().Text
-            ElseIf ICtl = GetComboBox08().Name Then
-                SurfacePlot.Axis(3).Label.Text = GetComboBox08().Text
-            ElseIf ICtl = GetComboBox1().Name Then
-                SurfacePlot.Axis(2).Label.Text = GetComboBox1().Text
-            ElseIf ICtl = GetAxis3LabelCombo().Name Then
-                SurfacePlot.Axis(4).Label.Text = GetAxis3LabelCombo().Text
+            If ICtl = ComboBox07.Name Then
+                SurfacePlot.Axis(0).Label.Text = ComboBox07.Text
+            ElseIf ICtl = ComboBox2.Name Then
+                SurfacePlot.Axis(1).Label.Text = ComboBox2.Text
+            ElseIf ICtl = ComboBox08.Name Then
+                SurfacePlot.Axis(3).Label.Text = ComboBox08.Text
+            ElseIf ICtl = ComboBox1.Name Then
+                SurfacePlot.Axis(2).Label.Text = ComboBox1.Text
+            ElseIf ICtl = Axis3LabelCombo.Name Then
+                SurfacePlot.Axis(4).Label.Text = Axis3LabelCombo.Text
 
             'Title1s..................................................................
-            ElseIf ICtl = GetComboBox06().Name Then
-                SurfacePlot.Labs.Title1(3).Text = GetComboBox06().Text
-            ElseIf ICtl = GetComboBox052().Name Then
-                SurfacePlot.Labs.Title2(3).Text = GetComboBox052().Text
+            ElseIf ICtl = ComboBox06.Name Then
+                SurfacePlot.Labs.Title1(3).Text = ComboBox06.Text
+            ElseIf ICtl = ComboBox052.Name Then
+                SurfacePlot.Labs.Title2(3).Text = ComboBox052.Text
 
-            ElseIf ICtl = GetComboBox042().Name Then
-                SurfacePlot.Labs.Title1(2).Text = GetComboBox042().Text
-            ElseIf ICtl = GetComboBox032().Name Then
-                SurfacePlot.Labs.Title2(2).Text = GetComboBox032().Text
+            ElseIf ICtl = ComboBox042.Name Then
+                SurfacePlot.Labs.Title1(2).Text = ComboBox042.Text
+            ElseIf ICtl = ComboBox032.Name Then
+                SurfacePlot.Labs.Title2(2).Text = ComboBox032.Text
 
-            ElseIf ICtl = GetComboBox022().Name Then
-                SurfacePlot.Legend.Label.Text = GetComboBox022().Text
-            ElseIf ICtl = GetComboBox35().Name Then
-                SurfacePlot.Legend.Label2.Text = GetComboBox35().Text
+            ElseIf ICtl = ComboBox022.Name Then
+                SurfacePlot.Legend.Label.Text = ComboBox022.Text
+            ElseIf ICtl = ComboBox35.Name Then
+                SurfacePlot.Legend.Label2.Text = ComboBox35.Text
 
             'MaxHold.................................................................
-            ElseIf ICtl = GetComboBox012().Name Then
+            ElseIf ICtl = ComboBox012.Name Then
                 ' Axes 2 and 3 always share one MaxHold. Axis 3 copies axis 2's value after it is
                 ' assigned, so both end up the same.
-                SurfacePlot.Axis(2).Ref.MaxHold = GetComboBox012().Text
+                SurfacePlot.Axis(2).Ref.MaxHold = ComboBox012.Text
                 SurfacePlot.Axis(3).Ref.MaxHold = SurfacePlot.Axis(2).Ref.MaxHold
-            ElseIf ICtl = GetComboBox02().Name Then
+            ElseIf ICtl = ComboBox02.Name Then
                 ' Axes 2 and 3 share one MinHold in the same way.
-                SurfacePlot.Axis(2).Ref.MinHold = GetComboBox02().Text
+                SurfacePlot.Axis(2).Ref.MinHold = ComboBox02.Text
                 SurfacePlot.Axis(3).Ref.MinHold = SurfacePlot.Axis(2).Ref.MinHold
 
-            ElseIf ICtl = GetComboBox03().Name Then
+            ElseIf ICtl = ComboBox03.Name Then
                 ' Axes 0 and 1 share their reference range: axis 1 copies axis 0.
-                SurfacePlot.Axis(0).Ref.MaxHold = GetComboBox03().Text
+                SurfacePlot.Axis(0).Ref.MaxHold = ComboBox03.Text
                 SurfacePlot.Axis(1).Ref.MaxHold = SurfacePlot.Axis(0).Ref.MaxHold
-            ElseIf ICtl = GetComboBox04().Name Then
-                SurfacePlot.Axis(0).Ref.MinHold = GetComboBox04().Text
+            ElseIf ICtl = ComboBox04.Name Then
+                SurfacePlot.Axis(0).Ref.MinHold = ComboBox04.Text
                 SurfacePlot.Axis(1).Ref.MinHold = SurfacePlot.Axis(0).Ref.MinHold
 
-            ElseIf ICtl = GetAxis3MaxHoldCombo().Name Then
-                SurfacePlot.Axis(4).Ref.MaxHold = GetAxis3MaxHoldCombo().Text
-            ElseIf ICtl = GetAxis3MinHoldCombo().Name Then
-                SurfacePlot.Axis(4).Ref.MinHold = GetAxis3MinHoldCombo().Text
+            ElseIf ICtl = Axis3MaxHoldCombo.Name Then
+                SurfacePlot.Axis(4).Ref.MaxHold = Axis3MaxHoldCombo.Text
+            ElseIf ICtl = Axis3MinHoldCombo.Name Then
+                SurfacePlot.Axis(4).Ref.MinHold = Axis3MinHoldCombo.Text
 
             'Crosses Axis Combos.....................................................
             ElseIf ICtl = GetComboBox082().Name _
@@ -73,59 +73,59 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
                 ' either combo rebuilds it from both, so neither half is lost.
                 SurfacePlot.Axis(2).CrossesAxis = GetComboBox082().Text & Chr(30) & _
                     GetComboBox84().Text
-            ElseIf ICtl = GetComboBox072().Name _
-                OrElse ICtl = GetComboBox82().Name Then
-                SurfacePlot.Axis(3).CrossesAxis = GetComboBox072().Text & Chr(30) & _
-                    GetComboBox82().Text
+            ElseIf ICtl = ComboBox072.Name _
+                OrElse ICtl = ComboBox82.Name Then
+                SurfacePlot.Axis(3).CrossesAxis = ComboBox072.Text & Chr(30) & _
+                    ComboBox82.Text
 
             ElseIf ICtl = GetComboBox05().Name _
                 OrElse ICtl = GetComboBox88().Name Then
                 SurfacePlot.Axis(0).CrossesAxis = GetComboBox05().Text & Chr(30) & _
                     GetComboBox88().Text
-            ElseIf ICtl = GetComboBox062().Name _
-                OrElse ICtl = GetComboBox92().Name Then
-                SurfacePlot.Axis(1).CrossesAxis = GetComboBox062().Text & Chr(30) & _
-                    GetComboBox92().Text
+            ElseIf ICtl = ComboBox062.Name _
+                OrElse ICtl = ComboBox92.Name Then
+                SurfacePlot.Axis(1).CrossesAxis = ComboBox062.Text & Chr(30) & _
+                    ComboBox92.Text
 
-            ElseIf ICtl = GetAxis3CrossXCombo().Name _
+            ElseIf ICtl = Axis3CrossXCombo.Name _
                 OrElse ICtl = GetComboBox78().Name Then
-                SurfacePlot.Axis(4).CrossesAxis = GetAxis3CrossXCombo().Text & Chr(30) & _
+                SurfacePlot.Axis(4).CrossesAxis = Axis3CrossXCombo.Text & Chr(30) & _
                     GetComboBox78().Text
 
             '--------Do Min and Max----------------------------------
-            ElseIf ICtl = GetComboBox10().Name Then
+            ElseIf ICtl = ComboBox10.Name Then
                 ' Each contour limit edit sets _numPointsFlag to 1 before storing the new limit.
                 _numPointsFlag = 1
-                SurfacePlot.ContourLimits.XMin = GetComboBox10().Text
+                SurfacePlot.ContourLimits.XMin = ComboBox10.Text
 
-            ElseIf ICtl = GetComboBox09().Name Then
+            ElseIf ICtl = ComboBox09.Name Then
                 _numPointsFlag = 1
-                SurfacePlot.ContourLimits.XMax = GetComboBox09().Text
+                SurfacePlot.ContourLimits.XMax = ComboBox09.Text
 
-            ElseIf ICtl = GetComboBox12().Name Then
+            ElseIf ICtl = ComboBox12.Name Then
                 _numPointsFlag = 1
-                SurfacePlot.ContourLimits.YMin = GetComboBox12().Text
+                SurfacePlot.ContourLimits.YMin = ComboBox12.Text
 
-            ElseIf ICtl = GetComboBox112().Name Then
+            ElseIf ICtl = ComboBox112.Name Then
                 _numPointsFlag = 1
-                SurfacePlot.ContourLimits.YMax = GetComboBox112().Text
+                SurfacePlot.ContourLimits.YMax = ComboBox112.Text
 
-            ElseIf ICtl = GetComboBox01().Name Then
+            ElseIf ICtl = ComboBox01.Name Then
                 _numPointsFlag = 1
-                SurfacePlot.ContourLimits.ZMin = GetComboBox01().Text
+                SurfacePlot.ContourLimits.ZMin = ComboBox01.Text
 
-            ElseIf ICtl = GetZMaxCombo().Name Then
+            ElseIf ICtl = ZMaxCombo.Name Then
                 _numPointsFlag = 1
-                SurfacePlot.ContourLimits.ZMax = GetZMaxCombo().Text
+                SurfacePlot.ContourLimits.ZMax = ZMaxCombo.Text
 
             'SetObs.................................................................
-            ElseIf ICtl = GetCombo02().Name Then
+            ElseIf ICtl = Combo02.Name Then
                 ' CInt rounds half to even, so 2.5 gives 2 and 3.5 gives 4. A value outside the
                 ' Integer range throws an OverflowException.
-                SurfacePlot.ObsPerGridPt = CInt(Reporting.SpecialFunctions.ToDouble2(GetCombo02().Text))
+                SurfacePlot.ObsPerGridPt = CInt(Reporting.SpecialFunctions.ToDouble2(Combo02.Text))
 
-            ElseIf ICtl = GetCombo01().Name Then
-                SurfacePlot.SmoothFactor = Reporting.SpecialFunctions.ToDouble2(GetCombo01().Text)
+            ElseIf ICtl = Combo01.Name Then
+                SurfacePlot.SmoothFactor = Reporting.SpecialFunctions.ToDouble2(Combo01.Text)
 
             End If
 
@@ -178,10 +178,10 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
             With SurfacePlot.Line(e.Index + 1)
                 If e.NewValue = CheckState.Unchecked Then
                     .Active = 0
-                    GetPanelSlot3().Enabled = False
+                    PanelSlot3.Enabled = False
                 Else
                     .Active = 1
-                    GetPanelSlot3().Enabled = True
+                    PanelSlot3.Enabled = True
                 End If
                 ' After a line is toggled, the legend list is repopulated before the redraw.
                 PopulateLegendList(SurfacePlot.NumLines - 1)
@@ -228,15 +228,15 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
                     .Modified = False
                     Dim ICtl As String = CType(d, TextBox).Name
 
-                    If ICtl = GetTextBoxSlot4().Name Then
+                    If ICtl = TextBoxSlot4.Name Then
                         ' Line edits go to the line selected in the list, at its index plus 1.
-                        SurfacePlot.Line(GetCheckedListBox46().SelectedIndex + 1).X1 = GetTextBoxSlot4().Text
-                    ElseIf ICtl = GetTextBoxSlot2().Name Then
-                        SurfacePlot.Line(GetCheckedListBox46().SelectedIndex + 1).X2 = GetTextBoxSlot2().Text
-                    ElseIf ICtl = GetTextBoxSlot3().Name Then
-                        SurfacePlot.Line(GetCheckedListBox46().SelectedIndex + 1).Y1 = GetTextBoxSlot3().Text
-                    ElseIf ICtl = GetTextBoxSlot1().Name Then
-                        SurfacePlot.Line(GetCheckedListBox46().SelectedIndex + 1).Y2 = GetTextBoxSlot1().Text
+                        SurfacePlot.Line(GetCheckedListBox46().SelectedIndex + 1).X1 = TextBoxSlot4.Text
+                    ElseIf ICtl = TextBoxSlot2.Name Then
+                        SurfacePlot.Line(GetCheckedListBox46().SelectedIndex + 1).X2 = TextBoxSlot2.Text
+                    ElseIf ICtl = TextBoxSlot3.Name Then
+                        SurfacePlot.Line(GetCheckedListBox46().SelectedIndex + 1).Y1 = TextBoxSlot3.Text
+                    ElseIf ICtl = TextBoxSlot1.Name Then
+                        SurfacePlot.Line(GetCheckedListBox46().SelectedIndex + 1).Y2 = TextBoxSlot1.Text
                     ElseIf ICtl = GetTextBoxSlot5().Name Then
                         SurfacePlot.Labs.Comments(GetCheckedListBox48().SelectedIndex + 1).Text = GetTextBoxSlot5().Text
                         ' The list item is updated too, so the list shows the new comment text.

@@ -14,27 +14,27 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
     Private Sub InitializeLegendOptions()
 
         If Not _eventsEnabled Then
-            AddHandler GetRadioButtonSlot1().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetGridRadio().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetColorRadio().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetSurfaceRadio().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetXAxisRadio().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonSlot9().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonSlot8().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetShadedRadio().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetZAxisRadio().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonSlot7().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonSlot6().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonSlot5().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetContourRadio().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetYAxisRadio().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonSlot4().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonSlot3().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetRadioButtonSlot2().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetWireframeRadio().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetBarRadio().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetLineRadio().CheckedChanged, AddressOf LegendPositionChanged
-            AddHandler GetPointsRadio().CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonSlot1.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler GridRadio.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler ColorRadio.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler SurfaceRadio.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler XAxisRadio.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonSlot9.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonSlot8.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler ShadedRadio.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler ZAxisRadio.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonSlot7.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonSlot6.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonSlot5.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler ContourRadio.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler YAxisRadio.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonSlot4.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonSlot3.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler RadioButtonSlot2.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler WireframeRadio.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler BarRadio.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler LineRadio.CheckedChanged, AddressOf LegendPositionChanged
+            AddHandler PointsRadio.CheckedChanged, AddressOf LegendPositionChanged
         End If
 
         ' Handlers are attached before these assignments, so checking a button here also raises
@@ -44,52 +44,52 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
                 ' Outside the plot, positions 0 to 11 each have a button.
                 Select Case SurfacePlot.Legend.Position
                     Case 0
-                        GetRadioButtonSlot1().Checked = True
+                        RadioButtonSlot1.Checked = True
                     Case 1
-                        GetGridRadio().Checked = True
+                        GridRadio.Checked = True
                     Case 2
-                        GetColorRadio().Checked = True
+                        ColorRadio.Checked = True
                     Case 3
-                        GetBarRadio().Checked = True
+                        BarRadio.Checked = True
                     Case 4
-                        GetLineRadio().Checked = True
+                        LineRadio.Checked = True
                     Case 5
-                        GetPointsRadio().Checked = True
+                        PointsRadio.Checked = True
                     Case 6
-                        GetSurfaceRadio().Checked = True
+                        SurfaceRadio.Checked = True
                     Case 7
-                        GetZAxisRadio().Checked = True
+                        ZAxisRadio.Checked = True
                     Case 8
-                        GetYAxisRadio().Checked = True
+                        YAxisRadio.Checked = True
                     Case 9
-                        GetShadedRadio().Checked = True
+                        ShadedRadio.Checked = True
                     Case 10
-                        GetContourRadio().Checked = True
+                        ContourRadio.Checked = True
                     Case 11
-                        GetWireframeRadio().Checked = True
+                        WireframeRadio.Checked = True
                 End Select
             ' Inside the plot only positions 0 to 5, 7, 10 and 12 have a button; any other
             ' position, or an Inside value other than 0 or 1, checks nothing here.
             Case 1
                 Select Case SurfacePlot.Legend.Position
                     Case 0
-                        GetXAxisRadio().Checked = True
+                        XAxisRadio.Checked = True
                     Case 1
-                        GetRadioButtonSlot9().Checked = True
+                        RadioButtonSlot9.Checked = True
                     Case 2
-                        GetRadioButtonSlot8().Checked = True
+                        RadioButtonSlot8.Checked = True
                     Case 3
-                        GetRadioButtonSlot4().Checked = True
+                        RadioButtonSlot4.Checked = True
                     Case 4
-                        GetRadioButtonSlot3().Checked = True
+                        RadioButtonSlot3.Checked = True
                     Case 5
-                        GetRadioButtonSlot2().Checked = True
+                        RadioButtonSlot2.Checked = True
                     Case 7
-                        GetRadioButtonSlot7().Checked = True
+                        RadioButtonSlot7.Checked = True
                     Case 12
-                        GetRadioButtonSlot6().Checked = True
+                        RadioButtonSlot6.Checked = True
                     Case 10
-                        GetRadioButtonSlot5().Checked = True
+                        RadioButtonSlot5.Checked = True
                 End Select
         End Select
 
@@ -101,14 +101,14 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         If Not _eventsEnabled Then
             AddHandler GetRadio02().CheckedChanged, AddressOf LayoutModeChanged
 
-            AddHandler GetRadio01().CheckedChanged, AddressOf LayoutModeChanged
+            AddHandler Radio01.CheckedChanged, AddressOf LayoutModeChanged
 
         End If
 
         ' Only Show_2D selects Radio01; every other ShowWall value falls to Radio02.
         Select Case SurfacePlot.Layout3D.ShowWall
             Case Enums._Display.Show_2D
-                GetRadio01().Checked = True
+                Radio01.Checked = True
             Case Else
                 GetRadio02().Checked = True
         End Select
@@ -200,11 +200,11 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
                 SurfacePlot.Axis(3).Scale = GetComboBoxA().SelectedIndex + 1
                 Select Case SurfacePlot.Axis(3).Scale
                     Case 1
-                        GetPanelF().Enabled = False
+                        PanelF.Enabled = False
                         SaveButton().Enabled = True
                         PlotButton().Enabled = True
                     Case 2
-                        GetPanelF().Enabled = True
+                        PanelF.Enabled = True
                         ' Under scale 2 the buttons are enabled only while LogFormat is 0.
                         If SurfacePlot.Axis(2).LogFormat = 0 Then
                             SaveButton().Enabled = True
@@ -220,11 +220,11 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
                 SurfacePlot.Axis(1).Scale = GetComboBoxD().SelectedIndex + 1
                 Select Case SurfacePlot.Axis(1).Scale
                     Case 1
-                        GetPanelI().Enabled = False
+                        PanelI.Enabled = False
                         CalculateButton().Enabled = True
                         ClearButton().Enabled = True
                     Case 2
-                        GetPanelI().Enabled = True
+                        PanelI.Enabled = True
                         If SurfacePlot.Axis(0).LogFormat = 0 Then
                             CalculateButton().Enabled = True
                             ClearButton().Enabled = True
@@ -234,19 +234,19 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
                         End If
                 End Select
             Case 2
-                SurfacePlot.Axis(4).Scale = GetComboBoxZ().SelectedIndex + 1
+                SurfacePlot.Axis(4).Scale = ComboBoxZ.SelectedIndex + 1
                 Select Case SurfacePlot.Axis(4).Scale
                     Case 1
-                        GetZMinControl().Enabled = False
-                        GetZMinFormatControl().Enabled = True
+                        ZMinControl.Enabled = False
+                        ZMinFormatControl.Enabled = True
 
                     Case 2
-                        GetZMinControl().Enabled = True
+                        ZMinControl.Enabled = True
                         If SurfacePlot.Axis(4).LogFormat = 0 Then
-                            GetZMinFormatControl().Enabled = True
+                            ZMinFormatControl.Enabled = True
 
                         Else
-                            GetZMinFormatControl().Enabled = False
+                            ZMinFormatControl.Enabled = False
 
                         End If
                 End Select
@@ -272,7 +272,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 
         Dim J, K, Var As Integer
         ' Cleared first so repeated calls do not append a second copy.
-        GetListBox01().Items.Clear()
+        ListBox01.Items.Clear()
         ' A shorter saved order is extended with identity values; for a length of 40, K is 39 and
         ' slots 40 to 48 get 40 to 48.
         If SurfacePlot.PaintListBoxOrder.Length - 1 < SurfacePlot.NumPaintListBoxOrder Then
@@ -286,10 +286,10 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 
         For J = 0 To SurfacePlot.NumPaintListBoxOrder
             ' Each stored value indexes NL, so it must lie between 0 and 48.
-            Var = GetListBox01().Items.Add(NL(SurfacePlot.PaintListBoxOrder(J)))
+            Var = ListBox01.Items.Add(NL(SurfacePlot.PaintListBoxOrder(J)))
         Next
         ' SelectIndex must be -1 to 48.
-        GetListBox01().SelectedIndex = SelectIndex
+        ListBox01.SelectedIndex = SelectIndex
 
     End Sub
 

@@ -26,86 +26,86 @@ Partial Public NotInheritable Class ViolinPlotFrm
 
                 ' Boxes are matched by Name in this order and the first match wins, so each
                 ' handled box needs a distinct Name.
-                If Nm = CType(GetUnitTextBox(), Control).Name Then
+                If Nm = CType(UnitTextBox, Control).Name Then
                     ' List positions are zero-based and the plot's collections start at 1, so
                     ' SelectedIndex 0 selects Line(1).
                     With Me._violinPlot.Line(GetCheckedList02().SelectedIndex + 1)
-                        .X1 = CType(GetUnitTextBox(), TextBox).Text
+                        .X1 = CType(UnitTextBox, TextBox).Text
                     End With
-                ElseIf Nm = CType(GetLabelTextBox(), Control).Name Then
+                ElseIf Nm = CType(LabelTextBox, Control).Name Then
                     With Me._violinPlot.Line(GetCheckedList02().SelectedIndex + 1)
-                        .X2 = CType(GetLabelTextBox(), TextBox).Text
+                        .X2 = CType(LabelTextBox, TextBox).Text
                     End With
-                ElseIf Nm = CType(GetValueTextBox(), Control).Name Then
+                ElseIf Nm = CType(ValueTextBox, Control).Name Then
                     With Me._violinPlot.Line(GetCheckedList02().SelectedIndex + 1)
-                        .Y1 = CType(GetValueTextBox(), TextBox).Text
+                        .Y1 = CType(ValueTextBox, TextBox).Text
                     End With
-                ElseIf Nm = CType(GetTitleTextBox(), Control).Name Then
+                ElseIf Nm = CType(TitleTextBox, Control).Name Then
                     With Me._violinPlot.Line(GetCheckedList02().SelectedIndex + 1)
-                        .Y2 = CType(GetTitleTextBox(), TextBox).Text
+                        .Y2 = CType(TitleTextBox, TextBox).Text
                     End With
-                ElseIf Nm = CType(GetTextBox22(), Control).Name Then
+                ElseIf Nm = CType(TextBox22, Control).Name Then
                     With Me._violinPlot.Labs.Comments(GetCheckedList04().SelectedIndex + 1)
-                        .Text = CType(GetTextBox22(), TextBox).Text
+                        .Text = CType(TextBox22, TextBox).Text
                     End With
                     ' The list item text is kept equal to the comment text.
-                    GetCheckedList04().Items(GetCheckedList04().SelectedIndex) = CType(GetTextBox22(), TextBox).Text
-                ElseIf Nm = CType(GetTextBox26(), Control).Name Then
+                    GetCheckedList04().Items(GetCheckedList04().SelectedIndex) = CType(TextBox22, TextBox).Text
+                ElseIf Nm = CType(TextBox26, Control).Name Then
                     ' The comment keeps one position per layout type, and only the slot for its
                     ' current LayType is changed.
                     Lay = Me._violinPlot.Labs.Comments(GetCheckedList04().SelectedIndex + 1).LayType
-                    Me._violinPlot.Labs.Comments(GetCheckedList04().SelectedIndex + 1).LocationV(Lay) = CType(GetTextBox26(), TextBox).Text
-                ElseIf Nm = CType(GetTextBox24(), Control).Name Then
+                    Me._violinPlot.Labs.Comments(GetCheckedList04().SelectedIndex + 1).LocationV(Lay) = CType(TextBox26, TextBox).Text
+                ElseIf Nm = CType(TextBox24, Control).Name Then
                     LayY = Me._violinPlot.Labs.Comments(GetCheckedList04().SelectedIndex + 1).LayType
-                    Me._violinPlot.Labs.Comments(GetCheckedList04().SelectedIndex + 1).LocationH(LayY) = CType(GetTextBox24(), TextBox).Text
-                ElseIf Nm = CType(GetTextBox50(), Control).Name Then
+                    Me._violinPlot.Labs.Comments(GetCheckedList04().SelectedIndex + 1).LocationH(LayY) = CType(TextBox24, TextBox).Text
+                ElseIf Nm = CType(TextBox50, Control).Name Then
                     LabIndex = GetCheckedList03().SelectedIndex + 1
                     With Me._violinPlot.ExtraSymbols.Ref(LabIndex)
-                        .LocationX = CType(GetTextBox50(), TextBox).Text
+                        .LocationX = CType(TextBox50, TextBox).Text
                     End With
-                ElseIf Nm = CType(GetTextBox46(), Control).Name Then
+                ElseIf Nm = CType(TextBox46, Control).Name Then
                     LabIndex = GetCheckedList03().SelectedIndex + 1
                     With Me._violinPlot.ExtraSymbols.Ref(LabIndex)
-                        .LocationY = CType(GetTextBox46(), TextBox).Text
+                        .LocationY = CType(TextBox46, TextBox).Text
                     End With
-                ElseIf Nm = CType(GetTextBox1(), Control).Name Then
+                ElseIf Nm = CType(TextBox1, Control).Name Then
                     ' GroupOrder maps the list row to a group index, so row order may differ from
                     ' GLab order.
                     IndexY = Me._violinPlot.Legend.GroupOrder(GetCheckList1().SelectedIndex + 1)
-                    Me._violinPlot.Legend.GLab(IndexY).TxT.Text = CType(GetTextBox1(), TextBox).Text
-                ElseIf Nm = CType(GetTextBoxSlot19(), Control).Name Then
+                    Me._violinPlot.Legend.GLab(IndexY).TxT.Text = CType(TextBox1, TextBox).Text
+                ElseIf Nm = CType(TextBoxSlot19, Control).Name Then
                     ' _tLabIndexMap turns a list position into a TLab index. With SelectedIndex 1
                     ' it reads _tLabIndexMap(2).
                     With Me._violinPlot.Legend.TLab(_tLabIndexMap(GetCheckedListBoxSlot24().SelectedIndex + 1))
-                        .CombiningText = CType(GetTextBoxSlot19(), TextBox).Text
+                        .CombiningText = CType(TextBoxSlot19, TextBox).Text
                     End With
-                ElseIf Nm = CType(get_TitleTextBox(), Control).Name Then
-                    With Me._violinPlot.LegendBP.Lab(_bpLabIndexMap(get_GroupsListBox().SelectedIndex + 1))
-                        .CombiningText = CType(get_TitleTextBox(), TextBox).Text
+                ElseIf Nm = CType(TitleTextBox, Control).Name Then
+                    With Me._violinPlot.LegendBP.Lab(_bpLabIndexMap(GroupsListBox.SelectedIndex + 1))
+                        .CombiningText = CType(TitleTextBox, TextBox).Text
                     End With
-                ElseIf Nm = CType(GetTextBox01(), Control).Name Then
-                    Me._violinPlot.Legend.VLab(_vLabIndexMap(GetCheckedList01().SelectedIndex + 1)).TxT.Text = CType(GetTextBox01(), TextBox).Text
-                ElseIf Nm = CType(GetTextBox03(), Control).Name Then
-                    Me._violinPlot.Legend.SLab(_sLabIndexMap(GetCheckedListBox01().SelectedIndex + 1)).TxT.Text = CType(GetTextBox03(), TextBox).Text
-                ElseIf Nm = CType(GetTextBox2(), Control).Name Then
+                ElseIf Nm = CType(TextBox01, Control).Name Then
+                    Me._violinPlot.Legend.VLab(_vLabIndexMap(GetCheckedList01().SelectedIndex + 1)).TxT.Text = CType(TextBox01, TextBox).Text
+                ElseIf Nm = CType(TextBox03, Control).Name Then
+                    Me._violinPlot.Legend.SLab(_sLabIndexMap(GetCheckedListBox01().SelectedIndex + 1)).TxT.Text = CType(TextBox03, TextBox).Text
+                ElseIf Nm = CType(TextBox2, Control).Name Then
                     IndexY = Me._violinPlot.Legend.GroupOrder(GetCheckList1().SelectedIndex + 1)
-                    Me._violinPlot.Legend.GLab(IndexY).Title.Text = CType(GetTextBox2(), TextBox).Text
-                ElseIf Nm = CType(get_SearchTextBox(), Control).Name Then
-                    Me._violinPlot.LegendBP.Lab(_bpLabIndexMap(get_GroupsListBox().SelectedIndex + 1)).TxT.Text = CType(get_SearchTextBox(), TextBox).Text
-                ElseIf Nm = CType(get_LabelTextBox(), Control).Name Then
-                    Me._violinPlot.LegendBP.Lab(_bpLabIndexMap(get_GroupsListBox().SelectedIndex + 1)).Title.Text = CType(get_LabelTextBox(), TextBox).Text
-                ElseIf Nm = CType(GetTextBoxSlot29(), Control).Name Then
-                    Me._violinPlot.Legend.TLab(_tLabIndexMap(GetCheckedListBoxSlot24().SelectedIndex + 1)).Title.Text = CType(GetTextBoxSlot29(), TextBox).Text
-                ElseIf Nm = CType(GetTextBox3(), Control).Name Then
-                    Me._violinPlot.Legend.VLab(_vLabIndexMap(GetCheckedList01().SelectedIndex + 1)).Title.Text = CType(GetTextBox3(), TextBox).Text
-                ElseIf Nm = CType(GetTextBox02(), Control).Name Then
-                    Me._violinPlot.Legend.SLab(_sLabIndexMap(GetCheckedListBox01().SelectedIndex + 1)).Title.Text = CType(GetTextBox02(), TextBox).Text
-                ElseIf Nm = CType(GetTextBox28(), Control).Name Then
-                    Me._violinPlot.HP.BinNumMinStr = CType(GetTextBox28(), TextBox).Text
-                ElseIf Nm = CType(GetTextBox38(), Control).Name Then
-                    Me._violinPlot.HP.BinIntMinStr = CType(GetTextBox38(), TextBox).Text
-                ElseIf Nm = CType(GetTextBox30(), Control).Name Then
-                    Me._violinPlot.HP.BinNumMaxStr = CType(GetTextBox30(), TextBox).Text
+                    Me._violinPlot.Legend.GLab(IndexY).Title.Text = CType(TextBox2, TextBox).Text
+                ElseIf Nm = CType(SearchTextBox, Control).Name Then
+                    Me._violinPlot.LegendBP.Lab(_bpLabIndexMap(GroupsListBox.SelectedIndex + 1)).TxT.Text = CType(SearchTextBox, TextBox).Text
+                ElseIf Nm = CType(LabelTextBox, Control).Name Then
+                    Me._violinPlot.LegendBP.Lab(_bpLabIndexMap(GroupsListBox.SelectedIndex + 1)).Title.Text = CType(LabelTextBox, TextBox).Text
+                ElseIf Nm = CType(TextBoxSlot29, Control).Name Then
+                    Me._violinPlot.Legend.TLab(_tLabIndexMap(GetCheckedListBoxSlot24().SelectedIndex + 1)).Title.Text = CType(TextBoxSlot29, TextBox).Text
+                ElseIf Nm = CType(TextBox3, Control).Name Then
+                    Me._violinPlot.Legend.VLab(_vLabIndexMap(GetCheckedList01().SelectedIndex + 1)).Title.Text = CType(TextBox3, TextBox).Text
+                ElseIf Nm = CType(TextBox02, Control).Name Then
+                    Me._violinPlot.Legend.SLab(_sLabIndexMap(GetCheckedListBox01().SelectedIndex + 1)).Title.Text = CType(TextBox02, TextBox).Text
+                ElseIf Nm = CType(TextBox28, Control).Name Then
+                    Me._violinPlot.HP.BinNumMinStr = CType(TextBox28, TextBox).Text
+                ElseIf Nm = CType(TextBox38, Control).Name Then
+                    Me._violinPlot.HP.BinIntMinStr = CType(TextBox38, TextBox).Text
+                ElseIf Nm = CType(TextBox30, Control).Name Then
+                    Me._violinPlot.HP.BinNumMaxStr = CType(TextBox30, TextBox).Text
                 Else
                     IndexY = Me._violinPlot.Legend.GroupOrder(GetCheckList1().SelectedIndex + 1)
                     YTitle(IndexY)

@@ -15,82 +15,82 @@ Partial Public NotInheritable Class ViolinPlotFrm
             ' Cases match on Name, so every listed button needs a distinct name; with a duplicate,
             ' the first matching Case wins.
             Select Case selected.Name
-                Case GetThirteenthRadioButton().Name
+                Case ThirteenthRadioButton.Name
                     ' Inside and Position together pick the legend slot. Outside uses Position 0
                     ' to 11 and 13 to 16; inside uses 0 to 5, 7, 10 and 12. A Position value alone
                     ' does not say where the legend goes.
                     _violinPlot.Legend.Inside = 0
                     _violinPlot.Legend.Position = 0
-                Case GetTwelfthRadioButton().Name
+                Case TwelfthRadioButton.Name
                     _violinPlot.Legend.Inside = 0
                     _violinPlot.Legend.Position = 1
-                Case GetEleventhRadioButton().Name
+                Case EleventhRadioButton.Name
                     _violinPlot.Legend.Inside = 0
                     _violinPlot.Legend.Position = 2
-                Case GetTenthRadioButton().Name
+                Case TenthRadioButton.Name
                     _violinPlot.Legend.Inside = 0
                     _violinPlot.Legend.Position = 3
-                Case GetNinthRadioButton().Name
+                Case NinthRadioButton.Name
                     _violinPlot.Legend.Inside = 0
                     _violinPlot.Legend.Position = 4
-                Case GetEighthRadioButton().Name
+                Case EighthRadioButton.Name
                     _violinPlot.Legend.Inside = 0
                     _violinPlot.Legend.Position = 5
-                Case GetFourthRadioButton().Name
+                Case FourthRadioButton.Name
                     _violinPlot.Legend.Inside = 0
                     _violinPlot.Legend.Position = 6
-                Case GetThirdRadioButton().Name
+                Case ThirdRadioButton.Name
                     _violinPlot.Legend.Inside = 0
                     _violinPlot.Legend.Position = 7
-                Case GetSecondRadioButton().Name
+                Case SecondRadioButton.Name
                     _violinPlot.Legend.Inside = 0
                     _violinPlot.Legend.Position = 8
-                Case GetSeventhRadioButton().Name
+                Case SeventhRadioButton.Name
                     _violinPlot.Legend.Inside = 0
                     _violinPlot.Legend.Position = 9
-                Case GetSixthRadioButton().Name
+                Case SixthRadioButton.Name
                     _violinPlot.Legend.Inside = 0
                     _violinPlot.Legend.Position = 10
-                Case GetFifthRadioButton().Name
+                Case FifthRadioButton.Name
                     _violinPlot.Legend.Inside = 0
                     _violinPlot.Legend.Position = 11
-                Case GetRadioButton21().Name
+                Case RadioButton21.Name
                     _violinPlot.Legend.Inside = 0
                     _violinPlot.Legend.Position = 13
-                Case GetRadioButton20().Name
+                Case RadioButton20.Name
                     _violinPlot.Legend.Inside = 0
                     _violinPlot.Legend.Position = 14
-                Case GetRadioButton19().Name
+                Case RadioButton19.Name
                     _violinPlot.Legend.Inside = 0
                     _violinPlot.Legend.Position = 15
-                Case GetRadioButton18().Name
+                Case RadioButton18.Name
                     _violinPlot.Legend.Inside = 0
                     _violinPlot.Legend.Position = 16
-                Case GetFirstRadioButton().Name
+                Case FirstRadioButton.Name
                     _violinPlot.Legend.Inside = 1
                     _violinPlot.Legend.Position = 0
-                Case GetTwentyFirstRadioButton().Name
+                Case TwentyFirstRadioButton.Name
                     _violinPlot.Legend.Inside = 1
                     _violinPlot.Legend.Position = 1
-                Case GetTwentiethRadioButton().Name
+                Case TwentiethRadioButton.Name
                     _violinPlot.Legend.Inside = 1
                     _violinPlot.Legend.Position = 2
-                Case GetSixteenthRadioButton().Name
+                Case SixteenthRadioButton.Name
                     _violinPlot.Legend.Inside = 1
                     _violinPlot.Legend.Position = 3
-                Case GetFifteenthRadioButton().Name
+                Case FifteenthRadioButton.Name
                     _violinPlot.Legend.Inside = 1
                     _violinPlot.Legend.Position = 4
-                Case GetFourteenthRadioButton().Name
+                Case FourteenthRadioButton.Name
                     _violinPlot.Legend.Inside = 1
                     _violinPlot.Legend.Position = 5
-                Case GetNineteenthRadioButton().Name
+                Case NineteenthRadioButton.Name
                     _violinPlot.Legend.Inside = 1
                     _violinPlot.Legend.Position = 7
-                Case GetEighteenthRadioButton().Name
+                Case EighteenthRadioButton.Name
                     _violinPlot.Legend.Inside = 1
                     _violinPlot.Legend.Position = 12
-                Case GetSeventeenthRadioButton().Name
+                Case SeventeenthRadioButton.Name
                     _violinPlot.Legend.Inside = 1
                     _violinPlot.Legend.Position = 10
             End Select
@@ -103,90 +103,90 @@ Partial Public NotInheritable Class ViolinPlotFrm
         Dim selected As RadioButton = CType(sender, RadioButton)
         If selected.Checked Then
             Select Case selected.Name
-                Case GetRadioIWidthAuto().Name
+                Case RadioIWidthAuto.Name
                     ' The spin box only takes input for the percentage method (1).
                     _violinPlot.Density.IntWidthMethod = 0
                     GetSpinBox24().Enabled = False
-                Case GetRadioIWidthPcnt().Name
+                Case RadioIWidthPcnt.Name
                     _violinPlot.Density.IntWidthMethod = 1
                     GetSpinBox24().Enabled = True
-                Case GetRadioButtonSlot3().Name
+                Case RadioButtonSlot3.Name
                     ' ApplyOrientation is called after PD.Orientation is set, so it acts on the
                     ' new value.
                     _violinPlot.PD.Orientation = 1
                     _violinPlot.ApplyOrientation()
-                Case GetRadioButtonSlot4().Name
+                Case RadioButtonSlot4.Name
                     _violinPlot.PD.Orientation = 0
                     _violinPlot.ApplyOrientation()
-                Case GetRadioButtonNC2().Name
+                Case RadioButtonNC2.Name
                     ' Each fence type shows its own panel and hides the other, so only one of
                     ' PanelNC6 and PanelNC7 is visible.
                     _violinPlot.Box.FenceType = 0
-                    GetPanelNC7().Visible = False
-                    GetPanelNC6().Visible = True
-                Case GetRadioButtonNC1().Name
+                    panelNc7.Visible = False
+                    PanelNC6.Visible = True
+                Case RadioButtonNC1.Name
                     _violinPlot.Box.FenceType = 1
-                    GetPanelNC6().Visible = False
-                    GetPanelNC7().Visible = True
-                Case GetRadioButton2().Name
+                    PanelNC6.Visible = False
+                    panelNc7.Visible = True
+                Case RadioButton2.Name
                     ' Source 1 disables the matching button and source 0 enables it. The same rule
                     ' holds for each whisker and crossbar side below.
                     _violinPlot.Box.SourceMedian = 1
-                    GetButtonNC3().Enabled = False
-                Case GetRadioButton1().Name
+                    ButtonNC3.Enabled = False
+                Case RadioButton1.Name
                     _violinPlot.Box.SourceMedian = 0
-                    GetButtonNC3().Enabled = True
-                Case GetRadioButtonNC6().Name
+                    ButtonNC3.Enabled = True
+                Case RadioButtonNC6.Name
                     ' Side(0) and Side(1) keep separate whisker and crossbar sources, each with
                     ' its own button.
                     _violinPlot.Box.Side(0).SourceWhisker = 1
-                    GetButtonNC7().Enabled = False
-                Case GetRadioButtonNC5().Name
+                    ButtonNC7.Enabled = False
+                Case RadioButtonNC5.Name
                     _violinPlot.Box.Side(0).SourceWhisker = 0
-                    GetButtonNC7().Enabled = True
-                Case GetRadioButtonNC4().Name
+                    ButtonNC7.Enabled = True
+                Case RadioButtonNC4.Name
                     _violinPlot.Box.Side(1).SourceWhisker = 1
-                    GetButtonNC9().Enabled = False
-                Case GetRadioButtonNC3().Name
+                    ButtonNC9.Enabled = False
+                Case RadioButtonNC3.Name
                     _violinPlot.Box.Side(1).SourceWhisker = 0
-                    GetButtonNC9().Enabled = True
-                Case GetRadioButtonNC10().Name
+                    ButtonNC9.Enabled = True
+                Case RadioButtonNC10.Name
                     _violinPlot.Box.Side(0).SourceCrossbar = 1
-                    GetButtonNC11().Enabled = False
-                Case GetRadioButtonNC9().Name
+                    ButtonNC11.Enabled = False
+                Case RadioButtonNC9.Name
                     _violinPlot.Box.Side(0).SourceCrossbar = 0
-                    GetButtonNC11().Enabled = True
-                Case GetRadioButtonNC8().Name
+                    ButtonNC11.Enabled = True
+                Case RadioButtonNC8.Name
                     _violinPlot.Box.Side(1).SourceCrossbar = 1
-                    GetButtonNC10().Enabled = False
-                Case GetRadioButtonNC7().Name
+                    ButtonNC10.Enabled = False
+                Case RadioButtonNC7.Name
                     _violinPlot.Box.Side(1).SourceCrossbar = 0
-                    GetButtonNC10().Enabled = True
-                Case get_QuartileRadioButton().Name
+                    ButtonNC10.Enabled = True
+                Case QuartileRadioButton.Name
                     ' The error bar button is enabled only for the Custom line source.
                     _violinPlot.ErrBar.LineSource = Enums._ParentCustom.Parent
-                    GetButtonControl25().Enabled = False
-                Case get_LinearRadioButton().Name
+                    ButtonControl25.Enabled = False
+                Case LinearRadioButton.Name
                     _violinPlot.ErrBar.LineSource = Enums._ParentCustom.Custom
-                    GetButtonControl25().Enabled = True
-                Case GetRadioButton42().Name
+                    ButtonControl25.Enabled = True
+                Case RadioButton42.Name
                     ' All three bin buttons call ApplyBinType, so the bin setting is worked out
                     ' there, not from which button fired.
                     ApplyBinType()
-                Case GetRadioButton46().Name
+                Case RadioButton46.Name
                     ApplyBinType()
-                Case GetRadioButton44().Name
+                Case RadioButton44.Name
                     ApplyBinType()
-                Case GetRadioButton02().Name
+                Case RadioButton02.Name
                     ' _customErrorSet becomes 1 for either option, so it records that a choice was
                     ' made, not which one.
                     _violinPlot.Ex.Custom = 0
                     _customErrorSet = 1
-                    GetPanel112().Enabled = False
-                Case GetRadioButton01().Name
+                    Panel112.Enabled = False
+                Case RadioButton01.Name
                     _violinPlot.Ex.Custom = 1
                     _customErrorSet = 1
-                    GetPanel112().Enabled = True
+                    Panel112.Enabled = True
             End Select
 
             RunPlotWorker()

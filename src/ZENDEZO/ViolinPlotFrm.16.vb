@@ -25,33 +25,33 @@ Partial Public NotInheritable Class ViolinPlotFrm
         With _violinPlot.Legend.SLab(LagNum2)
             If Checked = False Then
                 .Show = ShowIt.No
-                GetPanel022().Enabled = False
+                Panel022.Enabled = False
             Else
                 .Show = ShowIt.Yes
-                GetPanel022().Enabled = True
+                Panel022.Enabled = True
             End If
             If .CustomFont = CustomQuantity.No Then
-                GetCheckBox123().Checked = False
+                CheckBox123.Checked = False
             Else
-                GetCheckBox123().Checked = True
+                CheckBox123.Checked = True
             End If
             If .CustomLayout = CustomQuantity.No Then
-                GetCheckBox112().Checked = False
+                CheckBox112.Checked = False
             Else
-                GetCheckBox112().Checked = True
+                CheckBox112.Checked = True
             End If
             If .CustomTitle = CustomQuantity.No Then
-                GetCheckBox07().Checked = False
+                CheckBox07.Checked = False
             Else
-                GetCheckBox07().Checked = True
+                CheckBox07.Checked = True
             End If
             If .CustomSize = CustomQuantity.No Then
-                GetCheckBox102().Checked = False
+                CheckBox102.Checked = False
             Else
-                GetCheckBox102().Checked = True
+                CheckBox102.Checked = True
             End If
-            GetTextBox03().Text = .TxT.Text
-            GetTextBox02().Text = .Title.Text
+            TextBox03.Text = .TxT.Text
+            TextBox02.Text = .Title.Text
             ' A size of zero or below is replaced with 100 and stored back into the entry, so the
             ' entry keeps the default.
             If .SymbolSize > 0 Then
@@ -61,16 +61,16 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 GetSpinBox02().Value = .SymbolSize
             End If
             If .NewColumn = ShowIt.No Then
-                GetCheckBox09().Checked = False
+                CheckBox09.Checked = False
             Else
-                GetCheckBox09().Checked = True
+                CheckBox09.Checked = True
             End If
             If .ShowVertSpace = ShowIt.No Then
-                GetCheckBox08().Checked = False
+                CheckBox08.Checked = False
             Else
-                GetCheckBox08().Checked = True
+                CheckBox08.Checked = True
             End If
-            GetSpinBox01().Value = .VerticalSpace
+            SpinBox01.Value = .VerticalSpace
             If _isFormLoaded = False Then
                 Call RefreshLegendSymbols()
             End If
@@ -84,23 +84,23 @@ Partial Public NotInheritable Class ViolinPlotFrm
         Dim LagNum As Integer = GetCheckedList03().SelectedIndex + 1
         With _violinPlot.ExtraSymbols.Ref(LagNum)
             If .Active = ShowIt.No Then
-                GetPanel40().Enabled = False
+                Panel40.Enabled = False
             Else
-                GetPanel40().Enabled = True
+                Panel40.Enabled = True
             End If
-            GetTextBox50().Text = .LocationX
-            GetTextBox46().Text = .LocationY
+            TextBox50.Text = .LocationX
+            TextBox46.Text = .LocationY
         End With
-        Call PlotFormFactory.DrawSymbolImage(3, _violinPlot.ExtraSymbols.Group(LagNum), GetSplitButton58().Image)
+        Call PlotFormFactory.DrawSymbolImage(3, _violinPlot.ExtraSymbols.Group(LagNum), SplitButton58.Image)
     End Sub
 
 
     Private Sub RunPlotWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
         Dim TempData As LegendRenderer.ViolinPlotStructure = CType(e.Argument(0), LegendRenderer.ViolinPlotStructure).Clone
         Dim StartData As LegendRenderer.ViolinPlotInStructure = CType(e.Argument(1), LegendRenderer.ViolinPlotInStructure).Clone
-        Dim Worker As BackgroundWorker = GetPlotWorker()
+        Dim Worker As BackgroundWorker = PlotWorker
         Call LegendRenderer.DrawViolinPlot(StartData, TempData, Worker)
-        SetPlotWorker(Worker)
+        PlotWorker = Worker
     End Sub
 
     Private Sub OnPlotWorkCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
@@ -109,9 +109,9 @@ Partial Public NotInheritable Class ViolinPlotFrm
             If _isReady = True Then
                 ' While minimized, the finished file is not loaded into the picture box.
                 If Me.WindowState <> FormWindowState.Minimized Then
-                    Dim Picture As PictureBox = GetChartPicture()
+                    Dim Picture As PictureBox = ChartPicture
                     Call ChartHelpers.LoadImageFile(PlotInput.SPL.MetaFileName, Picture)
-                    SetChartPicture(CType(Picture, RenlevoControls.PictureBoxNC))
+                    ChartPicture = CType(Picture, RenlevoControls.PictureBoxNC)
                 End If
             End If
             _formIndex += 1

@@ -135,10 +135,10 @@ Partial Public NotInheritable Class ViolinPlotFrm
             Case 51, 53
                 ' The box-plot legend label row is mapped through _bpLabIndexMap. Row 0 resets
                 ' Lab(_bpLabIndexMap(1)). Lab(0) itself is only reset by steps 50 and 52.
-                _violinPlot.LegendBP.Lab(_bpLabIndexMap(get_GroupsListBox().SelectedIndex + 1)).TxT = CType(TextLineParms.Clone(), TextLineStructure)
+                _violinPlot.LegendBP.Lab(_bpLabIndexMap(GroupsListBox.SelectedIndex + 1)).TxT = CType(TextLineParms.Clone(), TextLineStructure)
 
             Case 54, 55
-                _violinPlot.LegendBP.Lab(_bpLabIndexMap(get_GroupsListBox().SelectedIndex + 1)).Title = CType(TextLineParms.Clone(), TextLineStructure)
+                _violinPlot.LegendBP.Lab(_bpLabIndexMap(GroupsListBox.SelectedIndex + 1)).Title = CType(TextLineParms.Clone(), TextLineStructure)
 
             ' Steps 101 to 118 reset the same title, axis and legend labels as steps 1 to 17 and
             ' 34. The order of 1 to 8 matches 101 to 108, so 105 resets Title1(0).

@@ -55,13 +55,13 @@ Partial Public NotInheritable Class ViolinPlotFrm
 				GetComboBox53().Top = GetComboBoxControl30().Top
 				GetComboBox4().Top = GetComboBox53().Top
 				GetComboBox22().Location = GetComboBoxControl30().Location
-				GetComboBox62().Location = GetComboBoxControl28().Location
+				ComboBox62.Location = ComboBoxControl28.Location
 				' A CenterType other than 0 or 1 leaves visibility as it was. The layout moves
 				' above still apply.
 				Select Case _violinPlot.ErrBar.CenterType
 					Case 0
-						GetComboBox62().Visible = False
-						GetComboBoxControl28().Visible = True
+						ComboBox62.Visible = False
+						ComboBoxControl28.Visible = True
 						Select Case _violinPlot.ErrBar.ErrorBarType
 							Case 2
 								GetLabelControl31().Enabled = True
@@ -103,8 +103,8 @@ Partial Public NotInheritable Class ViolinPlotFrm
 								GetLabel32().Visible = False
 						End Select
 					Case 1
-						GetComboBoxControl28().Visible = False
-						GetComboBox62().Visible = True
+						ComboBoxControl28.Visible = False
+						ComboBox62.Visible = True
 						' Median types other than 0 or 1 leave visibility unchanged.
 						Select Case _violinPlot.ErrBar.ErrorBarTypeMedian
 							Case 0
@@ -143,40 +143,40 @@ Partial Public NotInheritable Class ViolinPlotFrm
 		_violinPlot.Initialize()
 		_controlsVisible = True
 		' Every plot panel is set visible here. The case below does not hide the others.
-		GetPanel66().Visible = _controlsVisible
-		GetPanel102().Visible = _controlsVisible
-		GetPanel5().Visible = _controlsVisible
-		GetPanel89().Visible = _controlsVisible
-		GetPanel87().Visible = _controlsVisible
-		GetPanel94().Visible = _controlsVisible
+		Panel66.Visible = _controlsVisible
+		Panel102.Visible = _controlsVisible
+		Panel5.Visible = _controlsVisible
+		Panel89.Visible = _controlsVisible
+		Panel87.Visible = _controlsVisible
+		Panel94.Visible = _controlsVisible
 		' A PlotType not listed keeps the previous captions.
 		Select Case _violinPlot.PlotType
 			Case Enums.PlotKind.First2
-				GetPanel66().Visible = True
+				Panel66.Visible = True
 				_captionOne = Reporting.ResourceStrings.ReadString(120006)
 				_captionTwo = Reporting.ResourceStrings.ReadString(120013)
 			Case Enums.PlotKind.Third
-				GetPanel102().Visible = True
+				Panel102.Visible = True
 				_captionOne = Reporting.ResourceStrings.ReadString(515419)
 				_captionTwo = Reporting.ResourceStrings.ReadString(181724)
 			Case Enums.PlotKind.Fifth
-				GetPanel5().Visible = True
+				Panel5.Visible = True
 				' With one factor, the fifth plot kind also hides Panel06.
 				If _violinPlot.NumFactors = 1 Then
-					GetPanel06().Visible = False
+					Panel06.Visible = False
 				End If
 				_captionOne = Reporting.ResourceStrings.ReadString(120055)
 				_captionTwo = Reporting.ResourceStrings.ReadString(120062)
 			Case Enums.PlotKind.Second
-				GetPanel89().Visible = True
+				Panel89.Visible = True
 				_captionOne = Reporting.ResourceStrings.ReadString(120069)
 				_captionTwo = Reporting.ResourceStrings.ReadString(120078)
 			Case Enums.PlotKind.Fourth
-				GetPanel87().Visible = True
+				Panel87.Visible = True
 				_captionOne = Reporting.ResourceStrings.ReadString(120095)
 				_captionTwo = Reporting.ResourceStrings.ReadString(120104)
 			Case Enums.PlotKind.Sixth
-				GetPanel94().Visible = True
+				Panel94.Visible = True
 				_captionOne = Reporting.ResourceStrings.ReadString(120113)
 				_captionTwo = Reporting.ResourceStrings.ReadString(120120)
 		End Select
@@ -184,48 +184,48 @@ Partial Public NotInheritable Class ViolinPlotFrm
 		' gets the multi-factor one.
 		Select Case _violinPlot.NumFactors
 			Case 1
-				GetCheckBox51().Text = Reporting.ResourceStrings.ReadString(31164)
-				GetHeadingUnderline78().LabelText = Reporting.ResourceStrings.ReadString(30546)
-				GetHeadingUnderline66().LabelText = Reporting.ResourceStrings.ReadString(31207)
-				GetSettingsTabPage().Text = Reporting.ResourceStrings.ReadString(26756)
-				GetPanelSlot7().Visible = False
-				GetPanel09().Visible = False
-				GetButton33().Visible = False
-				GetButton112().Visible = False
-				GetButton84().Visible = False
+				CheckBox51.Text = Reporting.ResourceStrings.ReadString(31164)
+				HeadingUnderline78.LabelText = Reporting.ResourceStrings.ReadString(30546)
+				HeadingUnderline66.LabelText = Reporting.ResourceStrings.ReadString(31207)
+				SettingsTabPage.Text = Reporting.ResourceStrings.ReadString(26756)
+				PanelSlot7.Visible = False
+				Panel09.Visible = False
+				Button33.Visible = False
+				Button112.Visible = False
+				Button84.Visible = False
 				GetButton25().Visible = False
-				GetSplitButton1().Visible = True
-				GetSplitButton2().Visible = True
-				GetSplitButton32().Visible = True
-				GetSplitButton42().Visible = True
-				GetLabel16().Visible = False
+				SplitButton1.Visible = True
+				SplitButton2.Visible = True
+				SplitButton32.Visible = True
+				SplitButton42.Visible = True
+				Label16.Visible = False
 				GetSpinBox44().Visible = False
 			Case Else
-				GetCheckBox51().Text = Reporting.ResourceStrings.ReadString(85256)
-				GetHeadingUnderline78().LabelText = Reporting.ResourceStrings.ReadString(79383)
-				GetHeadingUnderline66().LabelText = Reporting.ResourceStrings.ReadString(79352)
-				GetSettingsTabPage().Text = Reporting.ResourceStrings.ReadString(89439)
-				GetPanelSlot7().Visible = True
-				GetPanel09().Visible = True
-				GetSplitButton1().Visible = False
-				GetSplitButton2().Visible = False
-				GetSplitButton32().Visible = False
-				GetSplitButton42().Visible = False
-				GetButton33().Visible = True
-				GetButton112().Visible = True
-				GetButton84().Visible = True
+				CheckBox51.Text = Reporting.ResourceStrings.ReadString(85256)
+				HeadingUnderline78.LabelText = Reporting.ResourceStrings.ReadString(79383)
+				HeadingUnderline66.LabelText = Reporting.ResourceStrings.ReadString(79352)
+				SettingsTabPage.Text = Reporting.ResourceStrings.ReadString(89439)
+				PanelSlot7.Visible = True
+				Panel09.Visible = True
+				SplitButton1.Visible = False
+				SplitButton2.Visible = False
+				SplitButton32.Visible = False
+				SplitButton42.Visible = False
+				Button33.Visible = True
+				Button112.Visible = True
+				Button84.Visible = True
 				GetButton25().Visible = True
 				' The multi-factor controls take the positions of their single-factor
 				' counterparts, so both sets occupy the same spots.
-				GetCheckBox86().Location = GetCheckBox33().Location
+				CheckBox86.Location = CheckBox33.Location
 				GetCheckBox72().Location = GetCheckBox22().Location
-				GetCheckBox13().Location = GetCheckBox9().Location
-				GetCheckBox32().Location = GetCheckBox23().Location
-				GetButton33().Location = GetButton44().Location
-				GetButton112().Location = GetButton2().Location
-				GetButton84().Location = GetButton92().Location
-				GetButton25().Location = GetButton110().Location
-				GetLabel16().Visible = True
+				CheckBox13.Location = CheckBox9.Location
+				CheckBox32.Location = CheckBox23.Location
+				Button33.Location = Button44.Location
+				Button112.Location = Button2.Location
+				Button84.Location = Button92.Location
+				GetButton25().Location = Button110.Location
+				Label16.Visible = True
 				GetSpinBox44().Visible = True
 		End Select
 		' This block must run after the factor block. It hides Button25 and SplitButton42, which
@@ -233,10 +233,10 @@ Partial Public NotInheritable Class ViolinPlotFrm
 		' for summary input.
 		Select Case DataInputType
 			Case Enums._ProcDataInputType.Summary, Enums._ProcDataInputType.MeansPlot, Enums._ProcDataInputType.DiffsPlot, Enums._ProcDataInputType.DiffsPlot1
-				GetCheckBox86().Text = Reporting.ResourceStrings.ReadString(120131)
+				CheckBox86.Text = Reporting.ResourceStrings.ReadString(120131)
 				' The Tag values set here differ across all three input types for the same
 				' checkbox.
-				GetCheckBox86().Tag = 451
+				CheckBox86.Tag = 451
 				Select Case DataInputType
 					Case Enums._ProcDataInputType.Summary
 						GetCheckBox72().Text = Reporting.ResourceStrings.ReadString(83455)
@@ -260,26 +260,26 @@ Partial Public NotInheritable Class ViolinPlotFrm
 						GetCheckBox62().Text = Reporting.ResourceStrings.ReadString(120225)
 						GetCheckBox62().Tag = 728
 				End Select
-				GetCheckBox13().Text = Reporting.ResourceStrings.ReadString(120254)
-				GetCheckBox13().Tag = 452
-				GetCheckBox32().Visible = False
-				GetSplitButton42().Visible = False
+				CheckBox13.Text = Reporting.ResourceStrings.ReadString(120254)
+				CheckBox13.Tag = 452
+				CheckBox32.Visible = False
+				SplitButton42.Visible = False
 				GetButton25().Visible = False
-				GetCheckBox33().Text = Reporting.ResourceStrings.ReadString(120131)
-				GetCheckBox33().Tag = 453
-				GetCheckBox9().Text = Reporting.ResourceStrings.ReadString(120254)
-				GetCheckBox9().Tag = 454
-				GetCheckBox23().Visible = False
-				GetButton110().Visible = False
-				GetCheckBox46().Text = Reporting.ResourceStrings.ReadString(120279)
-				GetCheckBox46().Tag = 455
-				GetCheckBox53().Text = Reporting.ResourceStrings.ReadString(120310)
-				GetCheckBox53().Tag = 457
+				CheckBox33.Text = Reporting.ResourceStrings.ReadString(120131)
+				CheckBox33.Tag = 453
+				CheckBox9.Text = Reporting.ResourceStrings.ReadString(120254)
+				CheckBox9.Tag = 454
+				CheckBox23.Visible = False
+				Button110.Visible = False
+				CheckBox46.Text = Reporting.ResourceStrings.ReadString(120279)
+				CheckBox46.Tag = 455
+				CheckBox53.Text = Reporting.ResourceStrings.ReadString(120310)
+				CheckBox53.Tag = 457
 		End Select
 		' The title joins the plot title, a separator, and a suffix that depends on whether there
 		' is one factor or several.
 		Me.Text = _violinPlot.PlotTitle & Reporting.ResourceStrings.ReadString(82976) & If(_violinPlot.NumFactors = 1, Reporting.ResourceStrings.ReadString(83042), Reporting.ResourceStrings.ReadString(82997))
-		GetAboutMenuItem().Text = _violinPlot.PlotTitle & Reporting.ResourceStrings.ReadString(83085)
+		AboutMenuItem.Text = _violinPlot.PlotTitle & Reporting.ResourceStrings.ReadString(83085)
 	End Sub
 End Class
 End Namespace

@@ -317,31 +317,31 @@ Partial Public NotInheritable Class ViolinPlotFrm
         '***************************************************************************
         If _isReady = False Then
             ' All 25 position radios share one handler, which is attached only on first load.
-            AddHandler GetThirteenthRadioButton().CheckedChanged, AddressOf OnLegendRadioChanged
-            AddHandler GetTwelfthRadioButton().CheckedChanged, AddressOf OnLegendRadioChanged
-            AddHandler GetEleventhRadioButton().CheckedChanged, AddressOf OnLegendRadioChanged
-            AddHandler GetFourthRadioButton().CheckedChanged, AddressOf OnLegendRadioChanged
-            AddHandler GetFirstRadioButton().CheckedChanged, AddressOf OnLegendRadioChanged
-            AddHandler GetTwentyFirstRadioButton().CheckedChanged, AddressOf OnLegendRadioChanged
-            AddHandler GetTwentiethRadioButton().CheckedChanged, AddressOf OnLegendRadioChanged
-            AddHandler GetSeventhRadioButton().CheckedChanged, AddressOf OnLegendRadioChanged
-            AddHandler GetThirdRadioButton().CheckedChanged, AddressOf OnLegendRadioChanged
-            AddHandler GetNineteenthRadioButton().CheckedChanged, AddressOf OnLegendRadioChanged
-            AddHandler GetEighteenthRadioButton().CheckedChanged, AddressOf OnLegendRadioChanged
-            AddHandler GetSeventeenthRadioButton().CheckedChanged, AddressOf OnLegendRadioChanged
-            AddHandler GetSixthRadioButton().CheckedChanged, AddressOf OnLegendRadioChanged
-            AddHandler GetSecondRadioButton().CheckedChanged, AddressOf OnLegendRadioChanged
-            AddHandler GetSixteenthRadioButton().CheckedChanged, AddressOf OnLegendRadioChanged
-            AddHandler GetFifteenthRadioButton().CheckedChanged, AddressOf OnLegendRadioChanged
-            AddHandler GetFourteenthRadioButton().CheckedChanged, AddressOf OnLegendRadioChanged
-            AddHandler GetFifthRadioButton().CheckedChanged, AddressOf OnLegendRadioChanged
-            AddHandler GetTenthRadioButton().CheckedChanged, AddressOf OnLegendRadioChanged
-            AddHandler GetNinthRadioButton().CheckedChanged, AddressOf OnLegendRadioChanged
-            AddHandler GetEighthRadioButton().CheckedChanged, AddressOf OnLegendRadioChanged
-            AddHandler GetRadioButton21().CheckedChanged, AddressOf OnLegendRadioChanged
-            AddHandler GetRadioButton20().CheckedChanged, AddressOf OnLegendRadioChanged
-            AddHandler GetRadioButton19().CheckedChanged, AddressOf OnLegendRadioChanged
-            AddHandler GetRadioButton18().CheckedChanged, AddressOf OnLegendRadioChanged
+            AddHandler ThirteenthRadioButton.CheckedChanged, AddressOf OnLegendRadioChanged
+            AddHandler TwelfthRadioButton.CheckedChanged, AddressOf OnLegendRadioChanged
+            AddHandler EleventhRadioButton.CheckedChanged, AddressOf OnLegendRadioChanged
+            AddHandler FourthRadioButton.CheckedChanged, AddressOf OnLegendRadioChanged
+            AddHandler FirstRadioButton.CheckedChanged, AddressOf OnLegendRadioChanged
+            AddHandler TwentyFirstRadioButton.CheckedChanged, AddressOf OnLegendRadioChanged
+            AddHandler TwentiethRadioButton.CheckedChanged, AddressOf OnLegendRadioChanged
+            AddHandler SeventhRadioButton.CheckedChanged, AddressOf OnLegendRadioChanged
+            AddHandler ThirdRadioButton.CheckedChanged, AddressOf OnLegendRadioChanged
+            AddHandler NineteenthRadioButton.CheckedChanged, AddressOf OnLegendRadioChanged
+            AddHandler EighteenthRadioButton.CheckedChanged, AddressOf OnLegendRadioChanged
+            AddHandler SeventeenthRadioButton.CheckedChanged, AddressOf OnLegendRadioChanged
+            AddHandler SixthRadioButton.CheckedChanged, AddressOf OnLegendRadioChanged
+            AddHandler SecondRadioButton.CheckedChanged, AddressOf OnLegendRadioChanged
+            AddHandler SixteenthRadioButton.CheckedChanged, AddressOf OnLegendRadioChanged
+            AddHandler FifteenthRadioButton.CheckedChanged, AddressOf OnLegendRadioChanged
+            AddHandler FourteenthRadioButton.CheckedChanged, AddressOf OnLegendRadioChanged
+            AddHandler FifthRadioButton.CheckedChanged, AddressOf OnLegendRadioChanged
+            AddHandler TenthRadioButton.CheckedChanged, AddressOf OnLegendRadioChanged
+            AddHandler NinthRadioButton.CheckedChanged, AddressOf OnLegendRadioChanged
+            AddHandler EighthRadioButton.CheckedChanged, AddressOf OnLegendRadioChanged
+            AddHandler RadioButton21.CheckedChanged, AddressOf OnLegendRadioChanged
+            AddHandler RadioButton20.CheckedChanged, AddressOf OnLegendRadioChanged
+            AddHandler RadioButton19.CheckedChanged, AddressOf OnLegendRadioChanged
+            AddHandler RadioButton18.CheckedChanged, AddressOf OnLegendRadioChanged
         End If
 
         ' Inside 0 and 1 pick different radio sets; any other Inside value checks nothing and
@@ -351,38 +351,38 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 ' Position 12 has no radio outside the plot and is skipped, as are values above
                 ' 16, leaving the previous selection.
                 Select Case _violinPlot.Legend.Position
-                    Case 0 : GetThirteenthRadioButton().Checked = True
-                    Case 1 : GetTwelfthRadioButton().Checked = True
-                    Case 2 : GetEleventhRadioButton().Checked = True
-                    Case 3 : GetTenthRadioButton().Checked = True
-                    Case 4 : GetNinthRadioButton().Checked = True
-                    Case 5 : GetEighthRadioButton().Checked = True
-                    Case 6 : GetFourthRadioButton().Checked = True
-                    Case 7 : GetThirdRadioButton().Checked = True
-                    Case 8 : GetSecondRadioButton().Checked = True
-                    Case 9 : GetSeventhRadioButton().Checked = True
-                    Case 10 : GetSixthRadioButton().Checked = True
-                    Case 11 : GetFifthRadioButton().Checked = True
+                    Case 0 : ThirteenthRadioButton.Checked = True
+                    Case 1 : TwelfthRadioButton.Checked = True
+                    Case 2 : EleventhRadioButton.Checked = True
+                    Case 3 : TenthRadioButton.Checked = True
+                    Case 4 : NinthRadioButton.Checked = True
+                    Case 5 : EighthRadioButton.Checked = True
+                    Case 6 : FourthRadioButton.Checked = True
+                    Case 7 : ThirdRadioButton.Checked = True
+                    Case 8 : SecondRadioButton.Checked = True
+                    Case 9 : SeventhRadioButton.Checked = True
+                    Case 10 : SixthRadioButton.Checked = True
+                    Case 11 : FifthRadioButton.Checked = True
                     ' Positions 13 to 16 use the RadioButton21 to RadioButton18 set, in descending
                     ' order.
-                    Case 13 : GetRadioButton21().Checked = True
-                    Case 14 : GetRadioButton20().Checked = True
-                    Case 15 : GetRadioButton19().Checked = True
-                    Case 16 : GetRadioButton18().Checked = True
+                    Case 13 : RadioButton21.Checked = True
+                    Case 14 : RadioButton20.Checked = True
+                    Case 15 : RadioButton19.Checked = True
+                    Case 16 : RadioButton18.Checked = True
                 End Select
             Case 1
                 ' Inside the plot only positions 0 to 5, 7, 10 and 12 have a radio; other values
                 ' leave the previous selection.
                 Select Case _violinPlot.Legend.Position
-                    Case 0 : GetFirstRadioButton().Checked = True
-                    Case 1 : GetTwentyFirstRadioButton().Checked = True
-                    Case 2 : GetTwentiethRadioButton().Checked = True
-                    Case 3 : GetSixteenthRadioButton().Checked = True
-                    Case 4 : GetFifteenthRadioButton().Checked = True
-                    Case 5 : GetFourteenthRadioButton().Checked = True
-                    Case 7 : GetNineteenthRadioButton().Checked = True
-                    Case 10 : GetSeventeenthRadioButton().Checked = True
-                    Case 12 : GetEighteenthRadioButton().Checked = True
+                    Case 0 : FirstRadioButton.Checked = True
+                    Case 1 : TwentyFirstRadioButton.Checked = True
+                    Case 2 : TwentiethRadioButton.Checked = True
+                    Case 3 : SixteenthRadioButton.Checked = True
+                    Case 4 : FifteenthRadioButton.Checked = True
+                    Case 5 : FourteenthRadioButton.Checked = True
+                    Case 7 : NineteenthRadioButton.Checked = True
+                    Case 10 : SeventeenthRadioButton.Checked = True
+                    Case 12 : EighteenthRadioButton.Checked = True
                 End Select
         End Select
     End Sub
@@ -452,19 +452,19 @@ Partial Public NotInheritable Class ViolinPlotFrm
             Case 1
                 ' Both axes get the same scale, one more than the combo index, e.g. index 0 gives
                 ' 1 and index 1 gives 2.
-                _violinPlot.Axis(0).Scale = GetComboBoxControl1().SelectedIndex + 1
-                _violinPlot.Axis(1).Scale = GetComboBoxControl1().SelectedIndex + 1
+                _violinPlot.Axis(0).Scale = ComboBoxControl1.SelectedIndex + 1
+                _violinPlot.Axis(1).Scale = ComboBoxControl1.SelectedIndex + 1
                 ' Only scales 1 and 2 change the panel and button states; any other value, such as
                 ' 0 from an index of -1, leaves them as they were.
                 Select Case _violinPlot.Axis(1).Scale
                     Case 1
-                        GetPanelControl2().Enabled = False
-                        GetButton1().Enabled = True
-                        GetButton43().Enabled = True
+                        PanelControl2.Enabled = False
+                        button1.Enabled = True
+                        Button43.Enabled = True
                     Case 2
-                        GetPanelControl2().Enabled = True
-                        GetButton1().Enabled = False
-                        GetButton43().Enabled = False
+                        PanelControl2.Enabled = True
+                        button1.Enabled = False
+                        Button43.Enabled = False
                 End Select
         End Select
         ' Runs for every option, including those that changed nothing.

@@ -6,7 +6,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
 
     Private Sub FillOrderList(ByVal curitem As Integer)
 
-        GetListBoxControl2().Items.Clear()
+        ListBoxControl2.Items.Clear()
 
         ' The upper bound is NumOrder, and names 0 to 21 are set, so NumOrder must be at least 21.
         Dim choicenames(_violinPlot.NumOrder) As String
@@ -37,16 +37,16 @@ Partial Public NotInheritable Class ViolinPlotFrm
         ' Rows follow SubOrder, not name order: row j shows the name for part SubOrder(j). The
         ' bound is inclusive, so NumOrderDisplayed + 1 rows are added.
         For j = 0 To _violinPlot.NumOrderDisplayed
-            Dim addind As Integer = GetListBoxControl2().Items.Add(choicenames(_violinPlot.SubOrder(j)))
+            Dim addind As Integer = ListBoxControl2.Items.Add(choicenames(_violinPlot.SubOrder(j)))
         Next
 
         ' curitem must be -1 or below the row count, or the ListBox throws.
-        GetListBoxControl2().SelectedIndex = curitem
+        ListBoxControl2.SelectedIndex = curitem
 
     End Sub
     Private Sub FillLegendList(ByVal curitem As Integer)
 
-        GetListBoxControl1().Items.Clear()
+        ListBoxControl1.Items.Clear()
 
         ' Only names 0 to 3 are set. Every EntryOrder value must be 0 to 3, because
         ' ListBox.Items.Add rejects Nothing.
@@ -57,10 +57,10 @@ Partial Public NotInheritable Class ViolinPlotFrm
         choicenames(3) = StringTable.ReadString(26815)
 
         For j = 0 To _violinPlot.Legend.NumEntryOrder
-            Dim addind As Integer = GetListBoxControl1().Items.Add(choicenames(_violinPlot.Legend.EntryOrder(j)))
+            Dim addind As Integer = ListBoxControl1.Items.Add(choicenames(_violinPlot.Legend.EntryOrder(j)))
         Next
 
-        GetListBoxControl1().SelectedIndex = curitem
+        ListBoxControl1.SelectedIndex = curitem
 
     End Sub
     Private Sub PopulateLegendList()
@@ -70,8 +70,8 @@ Partial Public NotInheritable Class ViolinPlotFrm
         GetCheckedListBoxSlot24().Items.Clear()
         Dim ct As Integer = 0
 
-        GetPanelSlot25().Enabled = False
-        GetPanelSlot15().Enabled = False
+        PanelSlot25.Enabled = False
+        PanelSlot15.Enabled = False
 
         ' Each connecting line is drawn only if its Show flag is on, so Active is synced before
         ' the list is rebuilt.
@@ -378,7 +378,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
     End Sub
 
     Private Sub DisableLegendBox()
-        GetPanel73().Enabled = False
+        Panel73.Enabled = False
     End Sub
 
     Private Sub RefreshLegendSymbols()
@@ -389,7 +389,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
         If ct > 0 Then
             ct = _sLabIndexMap(ct)
         End If
-        GetPanel022().Enabled = False
+        Panel022.Enabled = False
 
         ' Keeps one legend label per extra symbol reference. ReDim Preserve keeps the existing
         ' labels and gives SLab indices 0 to NumRefs.
@@ -419,7 +419,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
             End If
             ' Clears any pending request, since this pass covers it.
             _drawCount = 0
-            Dim worker As System.ComponentModel.BackgroundWorker = GetPlotWorker()
+            Dim worker As System.ComponentModel.BackgroundWorker = PlotWorker
             ' The worker receives the plot structure first and the input second, in one object
             ' array.
             Dim userData As Object() = {_violinPlot, PlotInput}

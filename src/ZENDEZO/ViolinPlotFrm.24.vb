@@ -76,28 +76,28 @@ Partial Public NotInheritable Class ViolinPlotFrm
 
         ' If none of the three options is checked, BinType and the control states are left
         ' unchanged.
-        If GetRadioButton42().Checked Then
+        If RadioButton42.Checked Then
             _violinPlot.HP.BinType = 0
-            GetPanel20().Enabled = False
-            GetPanel32().Enabled = False
-            GetLabel483().Enabled = True
+            Panel20.Enabled = False
+            Panel32.Enabled = False
+            Label483.Enabled = True
             GetSpinBox50().Enabled = True
-        ElseIf GetRadioButton46().Checked Then
+        ElseIf RadioButton46.Checked Then
             _violinPlot.HP.BinType = 1
-            GetPanel20().Enabled = True
-            GetPanel32().Enabled = False
+            Panel20.Enabled = True
+            Panel32.Enabled = False
             ' Skipped while the form is not ready, so the spin box value is not copied during
             ' setup. Abs turns a negative count positive.
             If _isReady = True Then
-                _violinPlot.HP.BinCountIn = System.Math.Abs(Convert.ToInt32(GetSpinBox26().Value))
+                _violinPlot.HP.BinCountIn = System.Math.Abs(Convert.ToInt32(SpinBox26.Value))
             End If
-            GetLabel483().Enabled = False
+            Label483.Enabled = False
             GetSpinBox50().Enabled = False
-        ElseIf GetRadioButton44().Checked Then
+        ElseIf RadioButton44.Checked Then
             _violinPlot.HP.BinType = 2
-            GetPanel20().Enabled = False
-            GetPanel32().Enabled = True
-            GetLabel483().Enabled = False
+            Panel20.Enabled = False
+            Panel32.Enabled = True
+            Label483.Enabled = False
             GetSpinBox50().Enabled = False
         End If
     End Sub
@@ -106,10 +106,10 @@ Partial Public NotInheritable Class ViolinPlotFrm
         If (_violinPlot.ErrBar.ShowBorder = 0) Then
             ' Linear is checked before Quartile is disabled. When ShowBorder is nonzero, Quartile
             ' is re-enabled but the current choice is left alone.
-            get_LinearRadioButton().Checked = True
-            get_QuartileRadioButton().Enabled = False
+            LinearRadioButton.Checked = True
+            QuartileRadioButton.Enabled = False
         Else
-            get_QuartileRadioButton().Enabled = True
+            QuartileRadioButton.Enabled = True
         End If
     End Sub
 
@@ -118,13 +118,13 @@ Partial Public NotInheritable Class ViolinPlotFrm
         ' through the tab pages, so it has to run before this.
         For Each TabPageTemp As TabPage In GetTabControl().TabPages
             For Each ControlTemp As Control In TabPageTemp.Controls
-                GetSecondBlueBorderPanel().Controls.Add(ControlTemp)
+                SecondBlueBorderPanel.Controls.Add(ControlTemp)
             Next
         Next
         'Copy the controls from the tabs to this new panel.
         GetTabControl().Enabled = False
         GetTabControl().Visible = False
-        For Each SubControl As Control In GetNcPanel().Controls
+        For Each SubControl As Control In NcPanel.Controls
             If TypeOf (SubControl) Is ButtonOrange Then
                 'Used to selection of button.
                 _tabIndex += 1
@@ -136,52 +136,52 @@ Partial Public NotInheritable Class ViolinPlotFrm
         ' controls. _tabIndex is not reset here, so it adds to whatever it held before.
         ReDim _tabButtonArray(_tabIndex - 1)
         ' This order, not the screen layout, is the order the Up and Down keys step through.
-        _tabButtonArray(0) = GetButtonOrange01()
-        _tabButtonArray(1) = GetButtonOrange1()
-        _tabButtonArray(2) = GetOrangeButton()
-        _tabButtonArray(3) = GetOrangeButtonFour()
-        _tabButtonArray(4) = GetOrange25()
-        _tabButtonArray(5) = GetOrangeButtonSix()
-        _tabButtonArray(6) = GetOrange49()
-        _tabButtonArray(7) = GetOrangeButtonSeven()
-        _tabButtonArray(8) = GetOrangeButtonFive()
-        _tabButtonArray(9) = GetOrangeButtonNine()
-        _tabButtonArray(10) = GetOrangeButtonThree()
-        _tabButtonArray(11) = GetOrange26()
-        _tabButtonArray(12) = GetOrangeButtonTen()
-        _tabButtonArray(13) = GetOrangeButtonEight()
-        _tabButtonArray(14) = GetOrangeButtonTwo()
-        _tabButtonArray(15) = GetOrange01()
-        _tabButtonArray(16) = GetOrangeButtonOne()
-        _tabButtonArray(17) = GetOrange24()
+        _tabButtonArray(0) = ButtonOrange01
+        _tabButtonArray(1) = ButtonOrange1
+        _tabButtonArray(2) = OrangeButton
+        _tabButtonArray(3) = OrangeButtonFour
+        _tabButtonArray(4) = Orange25
+        _tabButtonArray(5) = OrangeButtonSix
+        _tabButtonArray(6) = Orange49
+        _tabButtonArray(7) = OrangeButtonSeven
+        _tabButtonArray(8) = OrangeButtonFive
+        _tabButtonArray(9) = OrangeButtonNine
+        _tabButtonArray(10) = OrangeButtonThree
+        _tabButtonArray(11) = Orange26
+        _tabButtonArray(12) = OrangeButtonTen
+        _tabButtonArray(13) = OrangeButtonEight
+        _tabButtonArray(14) = OrangeButtonTwo
+        _tabButtonArray(15) = Orange01
+        _tabButtonArray(16) = OrangeButtonOne
+        _tabButtonArray(17) = Orange24
 
         ' The array must be filled before this, because SelectButton looks the sender up in it.
         ' Plot kinds not listed leave the current selection.
         Select Case _violinPlot.PlotType
             Case Enums.PlotKind.Third
-                SelectButton(GetButtonOrange1(), New System.Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
+                SelectButton(ButtonOrange1, New System.Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
             Case Enums.PlotKind.First2
-                SelectButton(GetOrangeButton(), New System.Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
+                SelectButton(OrangeButton, New System.Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
             Case Enums.PlotKind.Fifth
-                SelectButton(GetOrangeButtonFour(), New System.Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
+                SelectButton(OrangeButtonFour, New System.Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
             Case Enums.PlotKind.Second
-                SelectButton(GetOrange25(), New System.Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
+                SelectButton(Orange25, New System.Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
             Case Enums.PlotKind.Sixth
-                SelectButton(GetOrangeButtonSix(), New System.Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
+                SelectButton(OrangeButtonSix, New System.Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
             Case Enums.PlotKind.Fourth
-                SelectButton(GetOrange49(), New System.Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
+                SelectButton(Orange49, New System.Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
         End Select
     End Sub
 
     Private Sub ShowButtons()
-        GetButtonOrange01().Visible = False
-        GetHeadingLine01().Visible = True
-        GetButtonOrange1().Visible = True
-        GetOrangeButton().Visible = True
-        GetOrangeButtonFour().Visible = True
-        GetOrange25().Visible = True
-        GetOrangeButtonSix().Visible = True
-        GetOrange49().Visible = True
+        ButtonOrange01.Visible = False
+        HeadingLine01.Visible = True
+        ButtonOrange1.Visible = True
+        OrangeButton.Visible = True
+        OrangeButtonFour.Visible = True
+        Orange25.Visible = True
+        OrangeButtonSix.Visible = True
+        Orange49.Visible = True
     End Sub
 
     Private Sub LoadLocalizedText()
@@ -228,7 +228,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
         _labelTexts(16) = StringTable.ReadString(64310)
         _labelTexts(17) = StringTable.ReadString(64581)
         Dim Index As Integer
-        For Each SubControl As Control In GetNcPanel().Controls
+        For Each SubControl As Control In NcPanel.Controls
             If TypeOf SubControl Is Button Then
                 ' The number parsed from the control name is the index into the text array. Index
                 ' 0 is never filled and 18 is empty. A number above 18 throws.
@@ -250,9 +250,9 @@ Partial Public NotInheritable Class ViolinPlotFrm
         ' The page at position 3 is stored under the name of TabPage012, whatever page that
         ' position holds. Adding the same key twice makes Collection.Add throw, so this cannot run
         ' twice on one collection.
-        _activeTabPage = GetMainTabControl().TabPages(3)
-        _controlCollection.Add(_activeTabPage, GetTabPage012().Name, Nothing, Nothing)
-        GetMainTabControl().Controls.Remove(_activeTabPage)
+        _activeTabPage = MainTabControl.TabPages(3)
+        _controlCollection.Add(_activeTabPage, TabPage012.Name, Nothing, Nothing)
+        MainTabControl.Controls.Remove(_activeTabPage)
     End Sub
 
     Private Sub SelectButton(sender As Object, e As System.Windows.Forms.MouseEventArgs)
@@ -284,7 +284,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 ' Panels are matched by the number in their names. Only the first match is brought
                 ' to front. A second panel with the same number is neither brought to front nor
                 ' disabled.
-                For Each tabc As Control In GetSecondBlueBorderPanel().Controls
+                For Each tabc As Control In SecondBlueBorderPanel.Controls
                     Index = SeriesModule.ParseIntegerField(tabc.Name)
                     If NumIndex = Index Then
                         'Shows the current tabpage
@@ -293,7 +293,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                         Exit For
                     End If
                 Next
-                For Each tabc As Control In GetSecondBlueBorderPanel().Controls
+                For Each tabc As Control In SecondBlueBorderPanel.Controls
                     Index = SeriesModule.ParseIntegerField(tabc.Name)
                     If NumIndex <> Index Then
                         'Disables the other tabpages
@@ -336,7 +336,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 ReturnKeyPress = True
             End If
         ElseIf (keyData = Keys.Tab And GetRunButton().Focused) AndAlso GlobalSettings.PlotWidth = 0 Then
-            GetSecondNcButton().Focus()
+            SecondNcButton.Focus()
             ReturnKeyPress = True
         End If
 
@@ -350,13 +350,13 @@ Partial Public NotInheritable Class ViolinPlotFrm
         Dim RunButton As Button = GetRunButton()
         ChartHelpers.ApplyToggleButtonStyle(True, RunButton)
         ' The cast throws if the run button is not a ButtonNC.
-        SetRunButton2(CType(RunButton, ButtonNC))
+        RunButton = CType(RunButton, ButtonNC)
     End Sub
 
     Private Sub OnDisableClick(sender As Object, e As EventArgs)
         Dim RunButton As Button = GetRunButton()
         ChartHelpers.ApplyToggleButtonStyle(False, RunButton)
-        SetRunButton2(CType(RunButton, ButtonNC))
+        RunButton = CType(RunButton, ButtonNC)
     End Sub
 End Class
 End Namespace

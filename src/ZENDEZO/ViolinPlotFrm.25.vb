@@ -21,16 +21,16 @@ Partial Public NotInheritable Class ViolinPlotFrm
         ' A PlotWidth of zero means the panel collapses. Any other value expands it.
         Dim collapse As Boolean = (GlobalSettings.PlotWidth = 0)
         Dim runButton As Button = GetRunButton()
-        Dim curvedPanel As Panel = GetCurvedPanel()
-        Dim optionsPanel As Panel = GetOptionsPanel()
-        Dim contentSplit As SplitContainer = GetContentSplit()
+        Dim curvedPanel As Panel = CurvedPanel
+        Dim optionsPanel As Panel = OptionsPanel
+        Dim contentSplit As SplitContainer = ContentSplit
         ChartHelpers.TogglePanelCollapse(collapse, runButton, curvedPanel, optionsPanel, contentSplit)
         ' The helper works on base control types, so each control is cast back to the NC type its
         ' setter expects.
-        SetContentSplit(contentSplit)
-        SetOptionsPanel(CType(optionsPanel, PanelNC))
-        SetCurvedPanel(CType(curvedPanel, PanelCurvedNC))
-        SetRunButton2(CType(runButton, ButtonNC))
+        ContentSplit = contentSplit
+        OptionsPanel = CType(optionsPanel, PanelNC)
+        CurvedPanel = CType(curvedPanel, PanelCurvedNC)
+        RunButton = CType(runButton, ButtonNC)
 
     End Sub
     Private Sub OnPanelKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
@@ -62,10 +62,10 @@ Partial Public NotInheritable Class ViolinPlotFrm
         ' Changes are ignored until _isReady is set, so the picture mode is not touched before
         ' then.
         If _isReady Then
-            Dim showLegend As Boolean = GetShowLegendCheck().Checked
-            Dim chartPicture As PictureBox = GetChartPicture()
+            Dim showLegend As Boolean = ShowLegendCheck.Checked
+            Dim chartPicture As PictureBox = ChartPicture
             ChartHelpers.ApplyPictureDisplayMode(showLegend, chartPicture, 0)
-            SetChartPicture(CType(chartPicture, PictureBoxNC))
+            ChartPicture = CType(chartPicture, PictureBoxNC)
         End If
 
     End Sub
@@ -103,7 +103,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
 
     Private Sub PerformButtonClick(ByVal sender As Object, ByVal e As System.EventArgs)
 
-        GetExportButton().PerformClick()
+        ExportButton.PerformClick()
 
     End Sub
 #End Region

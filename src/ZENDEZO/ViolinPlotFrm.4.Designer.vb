@@ -2,7 +2,6 @@ Namespace ZENDEZO
 Partial Class ViolinPlotFrm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents _panelPtile02 As RenlevoControls.PanelNC
 
     Friend WithEvents _labelPtile02 As RenlevoControls.LabelNC
 
@@ -14,13 +13,9 @@ Partial Class ViolinPlotFrm
 
     Friend WithEvents _btnPtileFormat02 As RenlevoControls.ButtonNC
 
-    Friend WithEvents _labelNc92 As RenlevoControls.LabelNC
 
-    Friend WithEvents _labelNc91 As RenlevoControls.LabelNC
 
-    Friend WithEvents _labelNc90 As RenlevoControls.LabelNC
 
-    Friend WithEvents _labelNc93 As RenlevoControls.LabelNC
 
     Friend WithEvents _checkPtile01 As RenlevoControls.CheckBoxNC
 
@@ -36,19 +31,13 @@ Partial Class ViolinPlotFrm
 
     Friend WithEvents _btnPtileFormat01 As RenlevoControls.ButtonNC
 
-    Friend WithEvents _panelNc196 As RenlevoControls.PanelNC
 
-    Friend WithEvents _panelNc199 As RenlevoControls.PanelNC
 
-    Friend WithEvents _panelNc200 As RenlevoControls.PanelNC
 
-    Friend WithEvents _headingUnderline34 As RenlevoControls.HeadingUnderline
 
     Friend WithEvents _checkErrorBarLine As RenlevoControls.CheckBoxNC
 
-    Friend WithEvents _panelNc202 As RenlevoControls.PanelNC
 
-    Friend WithEvents _labelNc97 As RenlevoControls.LabelNC
 
     Friend WithEvents _btnErrorBarLine As RenlevoControls.ButtonNC
 
@@ -58,13 +47,10 @@ Partial Class ViolinPlotFrm
 
     Friend WithEvents _comboErrorBarType As RenlevoControls.ComboBoxNC
 
-    Friend WithEvents _labelNc96 As RenlevoControls.LabelNC
 
     Friend WithEvents _comboErrorBarMultiplier As RenlevoControls.ComboBoxNC
 
-    Friend WithEvents _labelNc95 As RenlevoControls.LabelNC
 
-    Friend WithEvents _panelNc204 As RenlevoControls.PanelNC
 
     Friend WithEvents _btnErrorBarFill As RenlevoControls.ButtonNC
 
@@ -78,38 +64,22 @@ Partial Class ViolinPlotFrm
 
     Friend WithEvents _checkErrorBarBorder As RenlevoControls.CheckBoxNC
 
-    Friend WithEvents _headingUnderline40 As RenlevoControls.HeadingUnderline
 
-    Friend WithEvents _panelNc192 As RenlevoControls.PanelNC
 
-    Friend WithEvents _headingUnderline47 As RenlevoControls.HeadingUnderline
 
     Friend WithEvents _checkNumSections As RenlevoControls.CheckBoxNC
 
-    Friend WithEvents _panelNc209 As RenlevoControls.PanelNC
 
-    Friend WithEvents _panelNc183 As RenlevoControls.PanelNC
 
-    Friend WithEvents _panelNc194 As RenlevoControls.PanelNC
 
-    Friend WithEvents _panelNc146 As RenlevoControls.PanelNC
 
-    Friend WithEvents _panelNc121 As RenlevoControls.PanelNC
 
-    Friend WithEvents _headingLine2 As RenlevoControls.HeadingLine
 
-    Friend WithEvents _panelNc114 As RenlevoControls.PanelNC
 
-    Friend WithEvents _panelNc193 As RenlevoControls.PanelNC
 
-    Friend WithEvents _panelNc148 As RenlevoControls.PanelNC
 
-    Friend WithEvents _panelNc150 As RenlevoControls.PanelNC
 
-    Friend WithEvents _headingLine9 As RenlevoControls.HeadingLine
 
-    Friend WithEvents _panelNc1888 As RenlevoControls.PanelNC
 
-    Friend WithEvents _panelNc116 As RenlevoControls.PanelNC
 End Class
 End Namespace

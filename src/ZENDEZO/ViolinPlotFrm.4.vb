@@ -10,26 +10,14 @@ Partial Public NotInheritable Class ViolinPlotFrm
     ''' control the field currently holds. Assigning a new instance moves those handlers to it and
     ''' unhooks the old control. Setting the field to Nothing leaves the handlers unattached.
     ''' </summary>
-    Friend WithEvents _tsm2_7 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _tsm2_8 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _tsm2_9 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _tsm2_10 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _tsm2_11 As System.Windows.Forms.ToolStripMenuItem
     ''' <summary>
     ''' Friend access lets any code in this assembly read or replace these controls directly.
     ''' Renaming or retyping one breaks those uses as well as every Handles clause that names it.
     ''' </summary>
     Friend WithEvents _spinLegendMarginLeft As RenlevoControls.SpinBoxNC
-    Friend WithEvents _label167 As RenlevoControls.LabelNC
     Friend WithEvents _spinNumGrp1s As RenlevoControls.SpinBoxNC
-    Friend WithEvents _label169 As RenlevoControls.LabelNC
-    Friend WithEvents _panel8 As RenlevoControls.PanelNC
-    Friend WithEvents _headingUnderline51 As RenlevoControls.HeadingUnderline
-    Friend WithEvents _tabControlNc1 As RenlevoControls.TabControlNC
     Friend WithEvents _tabPage4Nc As System.Windows.Forms.TabPage
     Friend WithEvents _tabPage8Nc As System.Windows.Forms.TabPage
-    Friend WithEvents _panelNc1 As RenlevoControls.PanelNC
-    Friend WithEvents _panelNc111 As RenlevoControls.PanelNC
     Friend WithEvents _radio5 As RenlevoControls.RadioButtonNC
     Friend WithEvents _radio14 As RenlevoControls.RadioButtonNC
     Friend WithEvents _radio9 As RenlevoControls.RadioButtonNC
@@ -51,20 +39,12 @@ Partial Public NotInheritable Class ViolinPlotFrm
     Friend WithEvents _radio10 As RenlevoControls.RadioButtonNC
     Friend WithEvents _radio7 As RenlevoControls.RadioButtonNC
     Friend WithEvents _radio6 As RenlevoControls.RadioButtonNC
-    Friend WithEvents _panelNc115 As RenlevoControls.PanelNC
-    Friend WithEvents _panelNc127 As RenlevoControls.PanelNC
-    Friend WithEvents _headingUnderline25 As RenlevoControls.HeadingUnderline
-    Friend WithEvents _panelNc128 As RenlevoControls.PanelNC
     Friend WithEvents _textRefLineY2 As RenlevoControls.TextBoxNC
-    Friend WithEvents _labelNc38 As RenlevoControls.LabelNC
     Friend WithEvents _textRefLineX2 As RenlevoControls.TextBoxNC
-    Friend WithEvents _labelNc43 As RenlevoControls.LabelNC
     Friend WithEvents _textRefLineY1 As RenlevoControls.TextBoxNC
-    Friend WithEvents _labelNc44 As RenlevoControls.LabelNC
     Friend WithEvents _textRefLineX1 As RenlevoControls.TextBoxNC
     Friend WithEvents _btnRefLine As RenlevoControls.SplitButton
     Friend WithEvents _btnAddLine As RenlevoControls.ButtonNC
-    Friend WithEvents _labelNc2 As RenlevoControls.LabelNC
 
 #End Region
 

@@ -17,86 +17,86 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 ' This edits the text of the label selected in GroupCheckedListBox, found through
                 ' the same map its check events use.
                 _violinPlot.Legend.TLab(_tLabIndexMap(GroupCheckedListBox.SelectedIndex + 1)).TxT.Text = CType(LabelComboBox, Control).Text
-            Case CType(GetComboBoxNc8, Control).Name
-                _violinPlot.Axis(0).Label.Text = CType(GetComboBoxNc8, Control).Text
-            Case CType(GetComboBoxNCSlot25, Control).Name
-                _violinPlot.Axis(1).Label.Text = CType(GetComboBoxNCSlot25, Control).Text
-            Case CType(GetComboBoxNc9, Control).Name
-                _violinPlot.Axis(2).Label.Text = CType(GetComboBoxNc9, Control).Text
-            Case CType(GetComboBoxNCSlot21, Control).Name
-                _violinPlot.Axis(3).Label.Text = CType(GetComboBoxNCSlot21, Control).Text
-            Case CType(GetComboBoxNc7, Control).Name
-                _violinPlot.Labs.Title1(2).Text = CType(GetComboBoxNc7, Control).Text
-            Case CType(GetComboBoxNc6, Control).Name
-                _violinPlot.Labs.Title2(2).Text = CType(GetComboBoxNc6, Control).Text
-            Case CType(GetComboBoxNc5, Control).Name
-                _violinPlot.Labs.Title1(3).Text = CType(GetComboBoxNc5, Control).Text
-            Case CType(GetComboBoxNc4, Control).Name
-                _violinPlot.Labs.Title2(3).Text = CType(GetComboBoxNc4, Control).Text
-            Case CType(GetComboBoxNCSlot42, Control).Name
-                _violinPlot.Labs.Title1(0).Text = CType(GetComboBoxNCSlot42, Control).Text
-            Case CType(GetComboBoxNCSlot39, Control).Name
-                _violinPlot.Labs.Title2(0).Text = CType(GetComboBoxNCSlot39, Control).Text
-            Case CType(GetComboBoxNCSlot34, Control).Name
-                _violinPlot.Labs.Title1(1).Text = CType(GetComboBoxNCSlot34, Control).Text
-            Case CType(GetComboBoxNCSlot31, Control).Name
-                _violinPlot.Labs.Title2(1).Text = CType(GetComboBoxNCSlot31, Control).Text
-            Case CType(GetComboBoxNc3, Control).Name
-                _violinPlot.Legend.Label.Text = CType(GetComboBoxNc3, Control).Text
-            Case CType(GetComboBox04, Control).Name
-                _violinPlot.Legend.Label2.Text = CType(GetComboBox04, Control).Text
-            Case CType(GetComboBoxControl4, Control).Name
+            Case CType(ComboBoxNc8, Control).Name
+                _violinPlot.Axis(0).Label.Text = CType(ComboBoxNc8, Control).Text
+            Case CType(ComboBoxNCSlot25, Control).Name
+                _violinPlot.Axis(1).Label.Text = CType(ComboBoxNCSlot25, Control).Text
+            Case CType(ComboBoxNc9, Control).Name
+                _violinPlot.Axis(2).Label.Text = CType(ComboBoxNc9, Control).Text
+            Case CType(ComboBoxNCSlot21, Control).Name
+                _violinPlot.Axis(3).Label.Text = CType(ComboBoxNCSlot21, Control).Text
+            Case CType(comboBoxNc7, Control).Name
+                _violinPlot.Labs.Title1(2).Text = CType(comboBoxNc7, Control).Text
+            Case CType(comboBoxNc6, Control).Name
+                _violinPlot.Labs.Title2(2).Text = CType(comboBoxNc6, Control).Text
+            Case CType(ComboBoxNC5, Control).Name
+                _violinPlot.Labs.Title1(3).Text = CType(ComboBoxNC5, Control).Text
+            Case CType(ComboBoxNC4, Control).Name
+                _violinPlot.Labs.Title2(3).Text = CType(ComboBoxNC4, Control).Text
+            Case CType(ComboBoxNCSlot42, Control).Name
+                _violinPlot.Labs.Title1(0).Text = CType(ComboBoxNCSlot42, Control).Text
+            Case CType(ComboBoxNCSlot39, Control).Name
+                _violinPlot.Labs.Title2(0).Text = CType(ComboBoxNCSlot39, Control).Text
+            Case CType(ComboBoxNCSlot34, Control).Name
+                _violinPlot.Labs.Title1(1).Text = CType(ComboBoxNCSlot34, Control).Text
+            Case CType(ComboBoxNCSlot31, Control).Name
+                _violinPlot.Labs.Title2(1).Text = CType(ComboBoxNCSlot31, Control).Text
+            Case CType(ComboBoxNc3, Control).Name
+                _violinPlot.Legend.Label.Text = CType(ComboBoxNc3, Control).Text
+            Case CType(ComboBox04, Control).Name
+                _violinPlot.Legend.Label2.Text = CType(ComboBox04, Control).Text
+            Case CType(ComboBoxControl4, Control).Name
                 ' Axes 0 and 1 share reference values. Axis 1 is always set from axis 0, so the
                 ' pair stays equal.
-                _violinPlot.Axis(0).Ref.MaxHold = CType(GetComboBoxControl4, Control).Text
+                _violinPlot.Axis(0).Ref.MaxHold = CType(ComboBoxControl4, Control).Text
                 _violinPlot.Axis(1).Ref.MaxHold = _violinPlot.Axis(0).Ref.MaxHold
-            Case CType(GetComboBoxControl5, Control).Name
-                _violinPlot.Axis(0).Ref.MinHold = CType(GetComboBoxControl5, Control).Text
+            Case CType(ComboBoxControl5, Control).Name
+                _violinPlot.Axis(0).Ref.MinHold = CType(ComboBoxControl5, Control).Text
                 _violinPlot.Axis(1).Ref.MinHold = _violinPlot.Axis(0).Ref.MinHold
-            Case CType(GetComboBoxControl8, Control).Name
-                _violinPlot.Axis(0).Ref.MaxLineStr = CType(GetComboBoxControl8, Control).Text
+            Case CType(ComboBoxControl8, Control).Name
+                _violinPlot.Axis(0).Ref.MaxLineStr = CType(ComboBoxControl8, Control).Text
                 _violinPlot.Axis(1).Ref.MaxLineStr = _violinPlot.Axis(0).Ref.MaxLineStr
-            Case CType(GetComboBoxControl9, Control).Name
-                _violinPlot.Axis(0).Ref.MinLineStr = CType(GetComboBoxControl9, Control).Text
+            Case CType(ComboBoxControl9, Control).Name
+                _violinPlot.Axis(0).Ref.MinLineStr = CType(ComboBoxControl9, Control).Text
                 _violinPlot.Axis(1).Ref.MinLineStr = _violinPlot.Axis(0).Ref.MinLineStr
-            Case CType(GetComboBoxControl6, Control).Name
+            Case CType(ComboBoxControl6, Control).Name
                 ' The same pairing holds for axes 3 and 2, with axis 3 as the source.
-                _violinPlot.Axis(3).Ref.MaxLineStr = CType(GetComboBoxControl6, Control).Text
+                _violinPlot.Axis(3).Ref.MaxLineStr = CType(ComboBoxControl6, Control).Text
                 _violinPlot.Axis(2).Ref.MaxLineStr = _violinPlot.Axis(3).Ref.MaxLineStr
-            Case CType(GetComboBoxControl7, Control).Name
-                _violinPlot.Axis(3).Ref.MinLineStr = CType(GetComboBoxControl7, Control).Text
+            Case CType(ComboBoxControl7, Control).Name
+                _violinPlot.Axis(3).Ref.MinLineStr = CType(ComboBoxControl7, Control).Text
                 _violinPlot.Axis(2).Ref.MinLineStr = _violinPlot.Axis(3).Ref.MinLineStr
-            Case CType(GetComboBoxControl13, Control).Name
-                _violinPlot.Axis(3).CrossesAxis = CType(GetComboBoxControl13, Control).Text
-            Case CType(GetComboBoxControl12, Control).Name
-                _violinPlot.Axis(2).CrossesAxis = CType(GetComboBoxControl12, Control).Text
-            Case CType(GetComboBoxControl10, Control).Name
-                _violinPlot.Axis(0).CrossesAxis = CType(GetComboBoxControl10, Control).Text
-            Case CType(GetComboBoxControl11, Control).Name
-                _violinPlot.Axis(1).CrossesAxis = CType(GetComboBoxControl11, Control).Text
-            Case CType(GetComboBox01, Control).Name
+            Case CType(ComboBoxControl13, Control).Name
+                _violinPlot.Axis(3).CrossesAxis = CType(ComboBoxControl13, Control).Text
+            Case CType(ComboBoxControl12, Control).Name
+                _violinPlot.Axis(2).CrossesAxis = CType(ComboBoxControl12, Control).Text
+            Case CType(ComboBoxControl10, Control).Name
+                _violinPlot.Axis(0).CrossesAxis = CType(ComboBoxControl10, Control).Text
+            Case CType(ComboBoxControl11, Control).Name
+                _violinPlot.Axis(1).CrossesAxis = CType(ComboBoxControl11, Control).Text
+            Case CType(ComboBox01, Control).Name
                 ' _customErrorSet records that the Ex limits were edited by hand here.
                 _customErrorSet = 1
-                _violinPlot.Ex.YMin = SpecialFunctions.ToDouble2(GetComboBox01.Text)
-            Case CType(GetComboBox022, Control).Name
+                _violinPlot.Ex.YMin = SpecialFunctions.ToDouble2(ComboBox01.Text)
+            Case CType(ComboBox022, Control).Name
                 _customErrorSet = 1
-                _violinPlot.Ex.YMax = SpecialFunctions.ToDouble2(GetComboBox022.Text)
-            Case CType(GetComboBoxControl17, Control).Name
-                _violinPlot.GridLine1(0).Txt = CType(GetComboBoxControl17, Control).Text
+                _violinPlot.Ex.YMax = SpecialFunctions.ToDouble2(ComboBox022.Text)
+            Case CType(ComboBoxControl17, Control).Name
+                _violinPlot.GridLine1(0).Txt = CType(ComboBoxControl17, Control).Text
                 ' Changing a grid line's text rebuilds the extra lines from both grid-line pairs.
                 ' The legend is rebuilt afterward because it lists those lines.
                 PlotFormFactory.BuildExtraLines(_violinPlot.NumExtraLines, _violinPlot.ExtraLines, _violinPlot.ExtraLineAddEnds, _violinPlot.GridLine1(0), _violinPlot.GridLine2(0), _violinPlot.GridLine1(1), _violinPlot.GridLine2(1))
                 Call RebuildLegend()
-            Case CType(GetComboBoxControl14, Control).Name
-                _violinPlot.GridLine2(0).Txt = CType(GetComboBoxControl14, Control).Text
+            Case CType(ComboBoxControl14, Control).Name
+                _violinPlot.GridLine2(0).Txt = CType(ComboBoxControl14, Control).Text
                 PlotFormFactory.BuildExtraLines(_violinPlot.NumExtraLines, _violinPlot.ExtraLines, _violinPlot.ExtraLineAddEnds, _violinPlot.GridLine1(0), _violinPlot.GridLine2(0), _violinPlot.GridLine1(1), _violinPlot.GridLine2(1))
                 Call RebuildLegend()
-            Case CType(GetComboBoxControl16, Control).Name
-                _violinPlot.GridLine1(1).Txt = CType(GetComboBoxControl16, Control).Text
+            Case CType(ComboBoxControl16, Control).Name
+                _violinPlot.GridLine1(1).Txt = CType(ComboBoxControl16, Control).Text
                 PlotFormFactory.BuildExtraLines(_violinPlot.NumExtraLines, _violinPlot.ExtraLines, _violinPlot.ExtraLineAddEnds, _violinPlot.GridLine1(0), _violinPlot.GridLine2(0), _violinPlot.GridLine1(1), _violinPlot.GridLine2(1))
                 Call RebuildLegend()
-            Case CType(GetComboBoxControl15, Control).Name
-                _violinPlot.GridLine2(1).Txt = CType(GetComboBoxControl15, Control).Text
+            Case CType(ComboBoxControl15, Control).Name
+                _violinPlot.GridLine2(1).Txt = CType(ComboBoxControl15, Control).Text
                 PlotFormFactory.BuildExtraLines(_violinPlot.NumExtraLines, _violinPlot.ExtraLines, _violinPlot.ExtraLineAddEnds, _violinPlot.GridLine1(0), _violinPlot.GridLine2(0), _violinPlot.GridLine1(1), _violinPlot.GridLine2(1))
                 Call RebuildLegend()
             Case CType(GetComboBoxControl30, Control).Name
@@ -117,10 +117,10 @@ Partial Public NotInheritable Class ViolinPlotFrm
     Private Sub BinUnitChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
         If _isReady = False Then Exit Sub
         Select Case CType(eventSender, ComboBox).Name
-            Case CType(GetComboBox40, Control).Name
+            Case CType(ComboBox40, Control).Name
                 ' The bin width is read with ParseAbsoluteDouble, not the conversion used by the
                 ' other numeric fields.
-                _violinPlot.HP.BinUnitIn = PlotRenderer3.ParseAbsoluteDouble(CType(GetComboBox40, Control).Text)
+                _violinPlot.HP.BinUnitIn = PlotRenderer3.ParseAbsoluteDouble(CType(ComboBox40, Control).Text)
         End Select
         Call RunPlotWorker()
     End Sub
@@ -142,10 +142,10 @@ Partial Public NotInheritable Class ViolinPlotFrm
                         ' GroupOrder maps the list position to the group label. Groups may be
                         ' listed in a different order from GLab.
                         .Legend.GLab(.Legend.GroupOrder(eventArgs.Index + 1)).Show = 0
-                        CType(GetPanel4, Control).Enabled = False
+                        CType(Panel4, Control).Enabled = False
                     Else
                         .Legend.GLab(.Legend.GroupOrder(eventArgs.Index + 1)).Show = 1
-                        CType(GetPanel4, Control).Enabled = True
+                        CType(Panel4, Control).Enabled = True
                     End If
                 End With
                 Call RunPlotWorker()
@@ -173,12 +173,12 @@ Partial Public NotInheritable Class ViolinPlotFrm
                     If Index <= _violinPlot.Legend.NumTLab And Index > 0 Then
                         If eventArgs.NewValue = Windows.Forms.CheckState.Unchecked Then
                             .TLab(Index).Show = 0
-                            CType(GetPanelSlot25, Control).Enabled = False
-                            CType(GetPanelSlot15, Control).Enabled = False
+                            CType(PanelSlot25, Control).Enabled = False
+                            CType(PanelSlot15, Control).Enabled = False
                         Else
                             .TLab(Index).Show = 1
-                            CType(GetPanelSlot25, Control).Enabled = True
-                            CType(GetPanelSlot15, Control).Enabled = True
+                            CType(PanelSlot25, Control).Enabled = True
+                            CType(PanelSlot15, Control).Enabled = True
                         End If
                         Call RunPlotWorker()
                     End If
@@ -189,10 +189,10 @@ Partial Public NotInheritable Class ViolinPlotFrm
                     If Index <= _violinPlot.Legend.NumVLab And Index > 0 Then
                         If eventArgs.NewValue = Windows.Forms.CheckState.Unchecked Then
                             .VLab(Index).Show = 0
-                            CType(GetPanel73, Control).Enabled = False
+                            CType(Panel73, Control).Enabled = False
                         Else
                             .VLab(Index).Show = 1
-                            CType(GetPanel73, Control).Enabled = True
+                            CType(Panel73, Control).Enabled = True
                         End If
                         Call RunPlotWorker()
                     End If
@@ -203,10 +203,10 @@ Partial Public NotInheritable Class ViolinPlotFrm
                     If Index <= _violinPlot.Legend.NumSLab And Index > 0 Then
                         If eventArgs.NewValue = Windows.Forms.CheckState.Unchecked Then
                             .SLab(Index).Show = 0
-                            CType(GetPanel022, Control).Enabled = False
+                            CType(Panel022, Control).Enabled = False
                         Else
                             .SLab(Index).Show = 1
-                            CType(GetPanel022, Control).Enabled = True
+                            CType(Panel022, Control).Enabled = True
                         End If
                         Call RunPlotWorker()
                     End If
@@ -217,10 +217,10 @@ Partial Public NotInheritable Class ViolinPlotFrm
                         ' Lines are indexed by list position + 1 with no map, so this list must
                         ' hold the lines in the same order as Line.
                         .Line(eventArgs.Index + 1).Active = 0
-                        CType(GetToolbarPanel, Control).Enabled = False
+                        CType(ToolbarPanel, Control).Enabled = False
                     Else
                         .Line(eventArgs.Index + 1).Active = 1
-                        CType(GetToolbarPanel, Control).Enabled = True
+                        CType(ToolbarPanel, Control).Enabled = True
                     End If
                     ' The line lists are refilled after toggling, so the other boxes match the new
                     ' Active state.
@@ -231,10 +231,10 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 With _violinPlot
                     If eventArgs.NewValue = Windows.Forms.CheckState.Unchecked Then
                         .ExtraSymbols.Ref(eventArgs.Index + 1).Active = 0
-                        CType(GetPanel40, Control).Enabled = False
+                        CType(Panel40, Control).Enabled = False
                     Else
                         .ExtraSymbols.Ref(eventArgs.Index + 1).Active = 1
-                        CType(GetPanel40, Control).Enabled = True
+                        CType(Panel40, Control).Enabled = True
                     End If
                     ' Legend symbols are refreshed before the redraw, so the legend shows only the
                     ' active extra symbols.
@@ -245,10 +245,10 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 With _violinPlot
                     If eventArgs.NewValue = Windows.Forms.CheckState.Unchecked Then
                         .Labs.Comments(eventArgs.Index + 1).Active = 0
-                        CType(GetPanel18, Control).Enabled = False
+                        CType(Panel18, Control).Enabled = False
                     Else
                         .Labs.Comments(eventArgs.Index + 1).Active = 1
-                        CType(GetPanel18, Control).Enabled = True
+                        CType(Panel18, Control).Enabled = True
                     End If
                 End With
                 Call RunPlotWorker()

@@ -6,7 +6,6 @@ Partial Class KMPlotFrm
     Friend WithEvents Panel52 As RenlevoControls.PanelNC
     Friend WithEvents Panel62 As RenlevoControls.PanelNC
     Friend WithEvents Panel72 As RenlevoControls.PanelNC
-    Friend WithEvents Button1 As RenlevoControls.ButtonOrange
     Friend WithEvents Button22 As RenlevoControls.ButtonOrange
     Friend WithEvents Tab1 As System.Windows.Forms.TabPage
     Friend WithEvents Tab2 As System.Windows.Forms.TabPage

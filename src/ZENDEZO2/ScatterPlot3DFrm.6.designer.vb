@@ -11,7 +11,6 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
     Friend WithEvents btnLinRegXY As RenlevoControls.ButtonNC
     Friend WithEvents checkLinRegXY As RenlevoControls.CheckBoxNC
     Friend WithEvents spinNumCalc As RenlevoControls.SpinBoxNC
-    Friend WithEvents label8 As System.Windows.Forms.Label
     Friend WithEvents btnRobRegQ As RenlevoControls.ButtonNC
     Friend WithEvents checkRobRegM As RenlevoControls.CheckBoxNC
     Friend WithEvents checkRobRegQ As RenlevoControls.CheckBoxNC
@@ -19,14 +18,9 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
     Friend WithEvents spinPolyOrder As RenlevoControls.SpinBoxNC
     Friend WithEvents dropDownConnectionOrder As RenlevoControls.ComboBoxNC
     Friend WithEvents spinRowsInSmooth As RenlevoControls.SpinBoxNC
-    Friend WithEvents label7 As System.Windows.Forms.Label
     Friend WithEvents spinLoessRobIter As RenlevoControls.SpinBoxNC
     Friend WithEvents spinCalcFracLoess As RenlevoControls.SpinBoxNC
     Friend WithEvents spinNumCalcLoess As RenlevoControls.SpinBoxNC
-    Friend WithEvents label11 As System.Windows.Forms.Label
-    Friend WithEvents label13 As System.Windows.Forms.Label
-    Friend WithEvents label15 As System.Windows.Forms.Label
-    Friend WithEvents label17 As System.Windows.Forms.Label
     Friend WithEvents checkRemoveIntercept As RenlevoControls.CheckBoxNC
     Friend WithEvents btnMedSmoothFill As RenlevoControls.ButtonNC
     Friend WithEvents checkMedSmoothFill As RenlevoControls.CheckBoxNC

@@ -3,21 +3,14 @@ Namespace ZENDEZO
 Partial Class ViolinPlotFrm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents _panel10 As RenlevoControls.PanelNC
-    Friend WithEvents _label191 As RenlevoControls.LabelNC
     Friend WithEvents _comboTLabelColorSource As RenlevoControls.ComboBoxNC
     Friend WithEvents _btnTLabelShift As RenlevoControls.ButtonNC
     Friend WithEvents _btnTLabelFont As RenlevoControls.ButtonNC
-    Friend WithEvents _headingUnderline57 As RenlevoControls.HeadingUnderline
     Friend WithEvents _tabPage3Nc As System.Windows.Forms.TabPage
     Friend WithEvents _checkJitter As RenlevoControls.CheckBoxNC
     Friend WithEvents _spinPercentJitterWidth As RenlevoControls.SpinBoxNC
-    Friend WithEvents _panelNc187 As RenlevoControls.PanelNC
-    Friend WithEvents _panelNc189 As RenlevoControls.PanelNC
-    Friend WithEvents _panelNc190 As RenlevoControls.PanelNC
     Friend WithEvents _checkPtileOutline As RenlevoControls.CheckBoxNC
     Friend WithEvents _btnPtileOutlineFormat As RenlevoControls.ButtonNC
-    Friend WithEvents _headingUnderline33 As RenlevoControls.HeadingUnderline
     Friend WithEvents _checkPtile15 As RenlevoControls.CheckBoxNC
     Friend WithEvents _panelPtile15 As RenlevoControls.PanelNC
     Friend WithEvents _labelPtile15 As RenlevoControls.LabelNC
@@ -56,6 +49,5 @@ Partial Class ViolinPlotFrm
     Friend WithEvents _checkPtile10 As RenlevoControls.CheckBoxNC
     Friend WithEvents _panelPtile10 As RenlevoControls.PanelNC
     Friend WithEvents _labelPtile10 As RenlevoControls.LabelNC
-    Friend WithEvents _spinPtileLimit10 As RenlevoControls.SpinBoxNC
 End Class
 End Namespace
