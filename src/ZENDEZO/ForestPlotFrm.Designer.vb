@@ -598,7 +598,7 @@ Partial Public NotInheritable Class ForestPlotFrm
     Friend WithEvents pnlTitleXAxBoxShow As RenlevoControls.PanelNC
     Friend WithEvents pnlTitleYAxBoxShow As RenlevoControls.PanelNC
     Friend WithEvents pnlTitleZAxBoxShow As RenlevoControls.PanelNC
-    Friend WithEvents RunButton2 As RenlevoControls.ButtonNC
+    Friend WithEvents RunButton2 As RenlevoControls.ButtonOrange
     Friend WithEvents btnAverageSymbol As RenlevoControls.ButtonNC
     Friend WithEvents btnBarSymbolShow As RenlevoControls.ButtonNC
     Friend WithEvents pnlBarBorderShow As RenlevoControls.PanelNC
@@ -820,7 +820,7 @@ Partial Public NotInheritable Class ForestPlotFrm
         Me.pnlTitleYAxBoxShow.Name = "pnlTitleYAxBoxShow"
         Me.pnlTitleZAxBoxShow = New RenlevoControls.PanelNC()
         Me.pnlTitleZAxBoxShow.Name = "pnlTitleZAxBoxShow"
-        Me.RunButton2 = New RenlevoControls.ButtonNC()
+        Me.RunButton2 = New RenlevoControls.ButtonOrange()
         Me.RunButton2.Name = "RunButton2"
         Me._btnAddComment = New RenlevoControls.ButtonNC()
         Me._btnAddSymbol = New RenlevoControls.ButtonNC()

@@ -61,8 +61,8 @@ Partial Public NotInheritable Class KMPlotFrm
     Friend WithEvents AtRiskGroupLayoutButton As RenlevoControls.ButtonNC
     Friend WithEvents AtRiskValueLayoutButton As RenlevoControls.ButtonNC
     Friend WithEvents AutoScaleCheckBox As RenlevoControls.CheckBoxNC
-    Friend WithEvents Axis1LineButton As RenlevoControls.ButtonNC
-    Friend WithEvents Axis2LineButton As RenlevoControls.ButtonNC
+    Friend WithEvents Axis1LineButton As RenlevoControls.SplitButton
+    Friend WithEvents Axis2LineButton As RenlevoControls.SplitButton
     Friend WithEvents AxisLabelOptionButton As RenlevoControls.ButtonNC
     Friend WithEvents Button03 As RenlevoControls.ButtonNC
     Friend WithEvents Button032 As RenlevoControls.ButtonNC
@@ -537,7 +537,7 @@ Partial Public NotInheritable Class KMPlotFrm
     Friend WithEvents RadioButtonSlot8 As RenlevoControls.RadioButtonNC
     Friend WithEvents RectangleShapeSlot34 As Microsoft.VisualBasic.PowerPacks.RectangleShape
     Friend WithEvents RightHeadingLine As RenlevoControls.HeadingLine
-    Friend WithEvents RunButton As RenlevoControls.ButtonNC
+    Friend WithEvents RunButton As RenlevoControls.ButtonOrange
     Friend WithEvents ScaleComboBox As RenlevoControls.ComboBoxNC
     Friend WithEvents SpinBox10 As RenlevoControls.SpinBoxNC
     Friend WithEvents SpinBox11 As RenlevoControls.SpinBoxNC
@@ -716,7 +716,6 @@ Partial Public NotInheritable Class KMPlotFrm
     Friend WithEvents pnTitle2_1 As RenlevoControls.PanelNC
     Friend WithEvents pnTitle2_2 As RenlevoControls.PanelNC
     Friend WithEvents pnTitle2_3 As RenlevoControls.PanelNC
-    Friend WithEvents RunCheckBoxClick As RenlevoControls.CheckBoxNC
     Friend WithEvents sbAxisGridMajor0 As RenlevoControls.SplitButton
     Friend WithEvents sbAxisGridMajor3 As RenlevoControls.SplitButton
     Friend WithEvents sbAxisGridMinor0 As RenlevoControls.SplitButton
@@ -1078,8 +1077,6 @@ Partial Public NotInheritable Class KMPlotFrm
         Me.pnTitle2_2.Name = "pnTitle2_2"
         Me.pnTitle2_3 = New RenlevoControls.PanelNC()
         Me.pnTitle2_3.Name = "pnTitle2_3"
-        Me.RunCheckBoxClick = New RenlevoControls.CheckBoxNC()
-        Me.RunCheckBoxClick.Name = "RunCheckBoxClick"
         Me.sbAxisGridMajor0 = New RenlevoControls.SplitButton()
         Me.sbAxisGridMajor0.Name = "sbAxisGridMajor0"
         Me.sbAxisGridMajor3 = New RenlevoControls.SplitButton()
@@ -1201,8 +1198,8 @@ Partial Public NotInheritable Class KMPlotFrm
         Me.AtRiskGroupLayoutButton = New RenlevoControls.ButtonNC()
         Me.AtRiskValueLayoutButton = New RenlevoControls.ButtonNC()
         Me.AutoScaleCheckBox = New RenlevoControls.CheckBoxNC()
-        Me.Axis1LineButton = New RenlevoControls.ButtonNC()
-        Me.Axis2LineButton = New RenlevoControls.ButtonNC()
+        Me.Axis1LineButton = New RenlevoControls.SplitButton()
+        Me.Axis2LineButton = New RenlevoControls.SplitButton()
         Me.AxisLabelOptionButton = New RenlevoControls.ButtonNC()
         Me.BlueBorderPanelOne = New RenlevoControls.PanelBlueBorder()
         Me.BlueBorderPanelTwo = New RenlevoControls.PanelBlueBorder()
@@ -2974,7 +2971,7 @@ Partial Public NotInheritable Class KMPlotFrm
         Me.RectangleShapeSlot34 = New Microsoft.VisualBasic.PowerPacks.RectangleShape()
         Me.RichTextBox_Notes = New System.Windows.Forms.RichTextBox()
         Me.RightHeadingLine = New RenlevoControls.HeadingLine()
-        Me.RunButton = New RenlevoControls.ButtonNC()
+        Me.RunButton = New RenlevoControls.ButtonOrange()
         Me.ScaleComboBox = New RenlevoControls.ComboBoxNC()
         Me.SecondarySplitter = New System.Windows.Forms.SplitContainer()
         Me.shapeContainer2 = New Microsoft.VisualBasic.PowerPacks.ShapeContainer()

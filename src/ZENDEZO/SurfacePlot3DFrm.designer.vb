@@ -371,7 +371,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
     Friend WithEvents YAxisRadio As RenlevoControls.RadioButtonNC
     Friend WithEvents ZAxisRadio As RenlevoControls.RadioButtonNC
     Friend WithEvents ZMaxCombo As RenlevoControls.ComboBoxNC
-    Friend WithEvents btnGradientStyle As RenlevoControls.ButtonNC
+    Friend WithEvents btnGradientStyle As RenlevoControls.SplitButton
     Friend WithEvents txtLineValueX1 As RenlevoControls.TextBoxNC
     Friend WithEvents txtLineValueX2 As RenlevoControls.TextBoxNC
     Friend WithEvents txtLineValueY1 As RenlevoControls.TextBoxNC
@@ -391,7 +391,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         Me.ZMinFormatControl.Name = "ZMinFormatControl"
         Me.btnLineValueEdge = New RenlevoControls.ButtonNC()
         Me.btnLineValueEdge.Name = "btnLineValueEdge"
-        Me.btnGradientStyle = New RenlevoControls.ButtonNC()
+        Me.btnGradientStyle = New RenlevoControls.SplitButton()
         Me.btnGradientStyle.Name = "btnGradientStyle"
         Me.txtLineValueX1 = New RenlevoControls.TextBoxNC()
         Me.txtLineValueX1.Name = "txtLineValueX1"

@@ -326,7 +326,7 @@ Partial Class ViolinPlotFrm
     Friend WithEvents CheckedList04 As System.Windows.Forms.CheckedListBox
     Friend WithEvents CheckedListBox01 As System.Windows.Forms.CheckedListBox
     Friend WithEvents CheckedListBoxSlot24 As System.Windows.Forms.CheckedListBox
-    Friend WithEvents CheckList1 As RenlevoControls.CheckBoxNC
+    Friend WithEvents CheckList1 As System.Windows.Forms.CheckedListBox
     Friend WithEvents ComboBox01 As RenlevoControls.ComboBoxNC
     Friend WithEvents ComboBox02 As RenlevoControls.ComboBoxNC
     Friend WithEvents ComboBox022 As RenlevoControls.ComboBoxNC
@@ -405,17 +405,17 @@ Partial Class ViolinPlotFrm
     Friend WithEvents ExtraSymbolsColorsSplitBut As RenlevoControls.SplitButton
     Friend WithEvents FifteenthRadioButton As RenlevoControls.RadioButtonNC
     Friend WithEvents FifthRadioButton As RenlevoControls.RadioButtonNC
-    Friend WithEvents FirstAxisGridMajorButton As RenlevoControls.ButtonNC
-    Friend WithEvents FirstAxisGridMinorButton As RenlevoControls.ButtonNC
-    Friend WithEvents FirstAxisLineButton As RenlevoControls.ButtonNC
+    Friend WithEvents FirstAxisGridMajorButton As RenlevoControls.SplitButton
+    Friend WithEvents FirstAxisGridMinorButton As RenlevoControls.SplitButton
+    Friend WithEvents FirstAxisLineButton As RenlevoControls.SplitButton
     Friend WithEvents FirstBoxSideConnectButton As RenlevoControls.ButtonNC
-    Friend WithEvents FirstGridLine1Button As RenlevoControls.ButtonNC
-    Friend WithEvents FirstGridLine2Button As RenlevoControls.ButtonNC
+    Friend WithEvents FirstGridLine1Button As RenlevoControls.SplitButton
+    Friend WithEvents FirstGridLine2Button As RenlevoControls.SplitButton
     Friend WithEvents FirstRadioButton As RenlevoControls.RadioButtonNC
     Friend WithEvents FourteenthRadioButton As RenlevoControls.RadioButtonNC
-    Friend WithEvents FourthAxisGridMajorButton As RenlevoControls.ButtonNC
-    Friend WithEvents FourthAxisGridMinorButton As RenlevoControls.ButtonNC
-    Friend WithEvents FourthAxisLineButton As RenlevoControls.ButtonNC
+    Friend WithEvents FourthAxisGridMajorButton As RenlevoControls.SplitButton
+    Friend WithEvents FourthAxisGridMinorButton As RenlevoControls.SplitButton
+    Friend WithEvents FourthAxisLineButton As RenlevoControls.SplitButton
     Friend WithEvents FourthRadioButton As RenlevoControls.RadioButtonNC
     Friend WithEvents GroupCheckedListBox As System.Windows.Forms.CheckedListBox
     Friend WithEvents GroupComboBox As RenlevoControls.ComboBoxNC
@@ -441,10 +441,10 @@ Partial Class ViolinPlotFrm
     Friend WithEvents LabelControl24 As RenlevoControls.LabelNC
     Friend WithEvents LabelControl29 As RenlevoControls.LabelNC
     Friend WithEvents LabelControl31 As RenlevoControls.LabelNC
-    Friend WithEvents LabelListBox As RenlevoControls.ListBoxNC
+    Friend WithEvents LabelListBox As System.Windows.Forms.CheckedListBox
     Friend WithEvents LabelTextBox2 As RenlevoControls.TextBoxNC
-    Friend WithEvents LegendFrameButton As RenlevoControls.ButtonNC
-    Friend WithEvents LineButton As RenlevoControls.ButtonNC
+    Friend WithEvents LegendFrameButton As RenlevoControls.SplitButton
+    Friend WithEvents LineButton As RenlevoControls.SplitButton
     Friend WithEvents ListBoxControl1 As RenlevoControls.ListBoxNC
     Friend WithEvents ListBoxControl2 As RenlevoControls.ListBoxNC
     Friend WithEvents MainSplitter As System.Windows.Forms.SplitContainer
@@ -525,7 +525,7 @@ Partial Class ViolinPlotFrm
     Friend WithEvents PanelSlot26 As RenlevoControls.PanelNC
     Friend WithEvents PanelSlot46 As RenlevoControls.PanelNC
     Friend WithEvents PanelSlot7 As RenlevoControls.PanelNC
-    Friend WithEvents PdBackgroundFrameButton As RenlevoControls.ButtonNC
+    Friend WithEvents PdBackgroundFrameButton As RenlevoControls.SplitButton
     Friend WithEvents PlotWorker As System.ComponentModel.BackgroundWorker
     Friend WithEvents QuantitySpinBox As RenlevoControls.SpinBoxNC
     Friend WithEvents RadioButton01 As RenlevoControls.RadioButtonNC
@@ -556,11 +556,11 @@ Partial Class ViolinPlotFrm
     Friend WithEvents RectangleShape As Microsoft.VisualBasic.PowerPacks.RectangleShape
     Friend WithEvents RunButton As RenlevoControls.ButtonNC
     Friend WithEvents RunButton2 As RenlevoControls.ButtonNC
-    Friend WithEvents SecondAxisLineButton As RenlevoControls.ButtonNC
+    Friend WithEvents SecondAxisLineButton As RenlevoControls.SplitButton
     Friend WithEvents SecondBlueBorderPanel As RenlevoControls.PanelNC
     Friend WithEvents SecondBoxSideConnectButton As RenlevoControls.ButtonNC
-    Friend WithEvents SecondGridLine1Button As RenlevoControls.ButtonNC
-    Friend WithEvents SecondGridLine2Button As RenlevoControls.ButtonNC
+    Friend WithEvents SecondGridLine1Button As RenlevoControls.SplitButton
+    Friend WithEvents SecondGridLine2Button As RenlevoControls.SplitButton
     Friend WithEvents SecondNcButton As RenlevoControls.ButtonNC
     Friend WithEvents SecondRadioButton As RenlevoControls.RadioButtonNC
     Friend WithEvents SettingsTabPage As System.Windows.Forms.TabPage
@@ -683,7 +683,7 @@ Partial Class ViolinPlotFrm
     Friend WithEvents TextBox50 As RenlevoControls.TextBoxNC
     Friend WithEvents TextBoxSlot19 As RenlevoControls.TextBoxNC
     Friend WithEvents TextBoxSlot29 As RenlevoControls.TextBoxNC
-    Friend WithEvents ThirdAxisLineButton As RenlevoControls.ButtonNC
+    Friend WithEvents ThirdAxisLineButton As RenlevoControls.SplitButton
     Friend WithEvents ThirdRadioButton As RenlevoControls.RadioButtonNC
     Friend WithEvents ThirteenthRadioButton As RenlevoControls.RadioButtonNC
     Friend WithEvents ThresholdSpinBox As RenlevoControls.SpinBoxNC
@@ -1788,7 +1788,7 @@ Partial Class ViolinPlotFrm
         Me.checkLine1Vert = New RenlevoControls.CheckBoxNC()
         Me.checkLine2Hort = New RenlevoControls.CheckBoxNC()
         Me.checkLine2Vert = New RenlevoControls.CheckBoxNC()
-        Me.CheckList1 = New RenlevoControls.CheckBoxNC()
+        Me.CheckList1 = New System.Windows.Forms.CheckedListBox()
         Me.checkMajorGridX = New RenlevoControls.CheckBoxNC()
         Me.checkMajorGridY = New RenlevoControls.CheckBoxNC()
         Me.checkMajorTicksLeft = New RenlevoControls.CheckBoxNC()
@@ -2068,21 +2068,21 @@ Partial Class ViolinPlotFrm
         Me.ExtraSymbolsColorsSplitBut = New RenlevoControls.SplitButton()
         Me.FifteenthRadioButton = New RenlevoControls.RadioButtonNC()
         Me.FifthRadioButton = New RenlevoControls.RadioButtonNC()
-        Me.FirstAxisGridMajorButton = New RenlevoControls.ButtonNC()
-        Me.FirstAxisGridMinorButton = New RenlevoControls.ButtonNC()
-        Me.FirstAxisLineButton = New RenlevoControls.ButtonNC()
+        Me.FirstAxisGridMajorButton = New RenlevoControls.SplitButton()
+        Me.FirstAxisGridMinorButton = New RenlevoControls.SplitButton()
+        Me.FirstAxisLineButton = New RenlevoControls.SplitButton()
         Me.FirstBoxSideConnectButton = New RenlevoControls.ButtonNC()
-        Me.FirstGridLine1Button = New RenlevoControls.ButtonNC()
-        Me.FirstGridLine2Button = New RenlevoControls.ButtonNC()
+        Me.FirstGridLine1Button = New RenlevoControls.SplitButton()
+        Me.FirstGridLine2Button = New RenlevoControls.SplitButton()
         Me.FirstRadioButton = New RenlevoControls.RadioButtonNC()
         Me.FontSizeMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.FooterPanel = New RenlevoControls.PanelNC()
         Me.FooterUnderline = New RenlevoControls.HeadingUnderline()
         Me.FooterUnderline2 = New RenlevoControls.HeadingUnderline()
         Me.FourteenthRadioButton = New RenlevoControls.RadioButtonNC()
-        Me.FourthAxisGridMajorButton = New RenlevoControls.ButtonNC()
-        Me.FourthAxisGridMinorButton = New RenlevoControls.ButtonNC()
-        Me.FourthAxisLineButton = New RenlevoControls.ButtonNC()
+        Me.FourthAxisGridMajorButton = New RenlevoControls.SplitButton()
+        Me.FourthAxisGridMinorButton = New RenlevoControls.SplitButton()
+        Me.FourthAxisLineButton = New RenlevoControls.SplitButton()
         Me.FourthRadioButton = New RenlevoControls.RadioButtonNC()
         Me.GridLinesMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.GroupCheckedListBox = New System.Windows.Forms.CheckedListBox()
@@ -2300,7 +2300,7 @@ Partial Class ViolinPlotFrm
         Me.labelDensityPlotWidth = New RenlevoControls.LabelNC()
         Me.labelDotPlotWidth = New RenlevoControls.LabelNC()
         Me.labelErrBarPlotWidth = New RenlevoControls.LabelNC()
-        Me.LabelListBox = New RenlevoControls.ListBoxNC()
+        Me.LabelListBox = New System.Windows.Forms.CheckedListBox()
         Me.LabelNC1 = New RenlevoControls.LabelNC()
         Me.LabelNC10 = New RenlevoControls.LabelNC()
         Me.LabelNC100 = New RenlevoControls.LabelNC()
@@ -2429,10 +2429,10 @@ Partial Class ViolinPlotFrm
         Me.labelYCenter = New RenlevoControls.LabelNC()
         Me.LeftAxisLabel = New RenlevoControls.LabelNC()
         Me.LegendContextMenu = New System.Windows.Forms.ContextMenuStrip()
-        Me.LegendFrameButton = New RenlevoControls.ButtonNC()
+        Me.LegendFrameButton = New RenlevoControls.SplitButton()
         Me.LegendPanel = New RenlevoControls.PanelNC()
         Me.LinearRadioButton = New RenlevoControls.RadioButtonNC()
-        Me.LineButton = New RenlevoControls.ButtonNC()
+        Me.LineButton = New RenlevoControls.SplitButton()
         Me.LineWidthMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ListBox_Comment = New System.Windows.Forms.CheckedListBox()
         Me.ListBox_DrawOrder = New RenlevoControls.ListBoxNC()
@@ -2798,7 +2798,7 @@ Partial Class ViolinPlotFrm
         Me.PanelSlot46 = New RenlevoControls.PanelNC()
         Me.PanelSlot7 = New RenlevoControls.PanelNC()
         Me.panelWhiskerBelowMedian = New RenlevoControls.PanelNC()
-        Me.PdBackgroundFrameButton = New RenlevoControls.ButtonNC()
+        Me.PdBackgroundFrameButton = New RenlevoControls.SplitButton()
         Me.picBox = New RenlevoControls.PictureBoxNC()
         Me.PlotContextMenu = New System.Windows.Forms.ContextMenuStrip()
         Me.PlotPanel = New RenlevoControls.PanelNC()
@@ -2897,7 +2897,7 @@ Partial Class ViolinPlotFrm
         Me.radioWhiskerMethodPercentile = New RenlevoControls.RadioButtonNC()
         Me.RectangleShape = New Microsoft.VisualBasic.PowerPacks.RectangleShape()
         Me.rectangleShape1 = New Microsoft.VisualBasic.PowerPacks.RectangleShape()
-        Me.ResetButton = New RenlevoControls.ButtonNC()
+        Me.ResetButton = New RenlevoControls.ButtonOrange()
         Me.ResetZoomMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ResultsPanel = New RenlevoControls.PanelNC()
         Me.RichTextBox_Notes = New System.Windows.Forms.RichTextBox()
@@ -2908,11 +2908,11 @@ Partial Class ViolinPlotFrm
         Me.SavePlotMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ScaleComboBox = New RenlevoControls.ComboBoxNC()
         Me.SearchTextBox = New RenlevoControls.TextBoxNC()
-        Me.SecondAxisLineButton = New RenlevoControls.ButtonNC()
+        Me.SecondAxisLineButton = New RenlevoControls.SplitButton()
         Me.SecondBlueBorderPanel = New RenlevoControls.PanelNC()
         Me.SecondBoxSideConnectButton = New RenlevoControls.ButtonNC()
-        Me.SecondGridLine1Button = New RenlevoControls.ButtonNC()
-        Me.SecondGridLine2Button = New RenlevoControls.ButtonNC()
+        Me.SecondGridLine1Button = New RenlevoControls.SplitButton()
+        Me.SecondGridLine2Button = New RenlevoControls.SplitButton()
         Me.SecondNcButton = New RenlevoControls.ButtonNC()
         Me.SecondRadioButton = New RenlevoControls.RadioButtonNC()
         Me.SectionHeadingLine = New RenlevoControls.HeadingLine()
@@ -3366,7 +3366,7 @@ Partial Class ViolinPlotFrm
         Me.textRefSymbolX = New RenlevoControls.TextBoxNC()
         Me.textRefSymbolY = New RenlevoControls.TextBoxNC()
         Me.textTSeparator = New RenlevoControls.TextBoxNC()
-        Me.ThirdAxisLineButton = New RenlevoControls.ButtonNC()
+        Me.ThirdAxisLineButton = New RenlevoControls.SplitButton()
         Me.ThirdRadioButton = New RenlevoControls.RadioButtonNC()
         Me.ThirteenthRadioButton = New RenlevoControls.RadioButtonNC()
         Me.thread1 = New System.ComponentModel.BackgroundWorker()

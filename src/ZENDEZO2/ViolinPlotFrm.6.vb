@@ -46,7 +46,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
     Friend WithEvents SettingsPanel As RenlevoControls.PanelNC
     Friend WithEvents YAxisLabel As RenlevoControls.LabelNC
     Friend WithEvents PaletteComboBox As RenlevoControls.ComboBoxNC
-    Friend WithEvents ResetButton As RenlevoControls.ButtonNC
+    Friend WithEvents ResetButton As RenlevoControls.ButtonOrange
     Friend WithEvents SaveButton As RenlevoControls.ButtonNC
     Friend WithEvents AxisHeadingUnderline As RenlevoControls.HeadingUnderline
     Friend WithEvents StatusLabel2 As RenlevoControls.LabelNC
