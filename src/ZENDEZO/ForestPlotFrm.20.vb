@@ -559,7 +559,7 @@ Partial Public Class ForestPlotFrm
         CopyButton = CType(btn, ButtonNC)
         btn = GetHelpButton()
         Call BindButton(btn)
-        HelpButton = CType(btn, ButtonNC)
+        HelpButton = CType(btn, ButtonOrange)
         btn = SaveButton
         Call BindButton(btn)
         SaveButton = CType(btn, ButtonNC)
@@ -720,10 +720,10 @@ Partial Public Class ForestPlotFrm
 
         btn = RefreshButton
         Call BindButton(btn)
-        RefreshButton = CType(btn, ButtonNC)
+        RefreshButton = CType(btn, ButtonOrange)
         btn = ExportButton
         Call BindButton(btn)
-        ExportButton = CType(btn, ButtonNC)
+        ExportButton = CType(btn, ButtonOrange)
         btn = CancelButton
         Call BindButton(btn)
         CancelButton = CType(btn, ButtonNC)
@@ -1302,7 +1302,7 @@ Partial Public Class ForestPlotFrm
         Call ApplyLegendSymbols()
         btn = CloseButton
         Call BindButton(btn)
-        CloseButton = CType(btn, ButtonNC)
+        CloseButton = CType(btn, ButtonOrange)
         btn = RunButton
         Call BindButton(btn)
         RunButton = CType(btn, ButtonNC)

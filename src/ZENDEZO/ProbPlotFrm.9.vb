@@ -290,25 +290,25 @@ Partial Public NotInheritable Class ProbPlotFrm
                 Case BtnComment.Name
                     LastButtonCode = 321
                     LoadTextEdit(BtnComment, PlotParms.Labs.Comments(LstComments.SelectedIndex + 1), "", ChartForm)
-                Case BtnHistoVert.Name
+                Case _btnHistoVert.Name
                     LastButtonCode = 324
-                    LoadHistoEdit("", BtnHistoVert, PlotParms.BorderHistoVert, ChartForm)
-                Case BtnHistoHort.Name
+                    LoadHistoEdit("", _btnHistoVert, PlotParms.BorderHistoVert, ChartForm)
+                Case _btnHistoHort.Name
                     LastButtonCode = 325
-                    LoadHistoEdit("", BtnHistoHort, PlotParms.BorderHistoHort, ChartForm)
-                Case BtnDTraceVert.Name
+                    LoadHistoEdit("", _btnHistoHort, PlotParms.BorderHistoHort, ChartForm)
+                Case _btnDTraceVert.Name
                     LastButtonCode = 326
-                    LoadDTraceEdit("", BtnDTraceVert, PlotParms.BorderDTraceVert, ChartForm)
-                Case BtnDTraceHort.Name
+                    LoadDTraceEdit("", _btnDTraceVert, PlotParms.BorderDTraceVert, ChartForm)
+                Case _btnDTraceHort.Name
                     LastButtonCode = 327
-                    LoadDTraceEdit("", BtnDTraceHort, PlotParms.BorderDTraceHort, ChartForm)
+                    LoadDTraceEdit("", _btnDTraceHort, PlotParms.BorderDTraceHort, ChartForm)
                 Case BtnDataLabel.Name
                     LastButtonCode = 461
                     LoadTextEdit(BtnDataLabel, PlotParms.DataLabel, "", ChartForm)
                 Case BtnDataLabelFont.Name
                     LastButtonCode = 462
                     LoadFontEdit(3, 3, "", PlotParms.DataLabel, ChartForm)
-                Case BtnSymbols.Name
+                Case _btnSymbols.Name
                     LastButtonCode = 600
                     ' Copied from the defaults before the editor opens, as the existing note says,
                     ' so MakeChart sees one value.

@@ -6121,7 +6121,7 @@ Partial Class ViolinPlotFrm
         Return CheckBox72
     End Function
 
-    Friend Function GetCheckList1() As RenlevoControls.CheckBoxNC
+    Friend Function GetCheckList1() As System.Windows.Forms.CheckedListBox
         Return CheckList1
     End Function
 
