@@ -88,7 +88,7 @@ Partial Public NotInheritable Class ForestPlotFrm
 
     Private Sub HideTab()
 
-        With ForestTabControl
+        With MainTabs
 
             ' This is the fourth page, because the index is zero-based. It is stored in _items
             ' before it is removed, so the page object is kept. A second call would add the same
@@ -96,7 +96,7 @@ Partial Public NotInheritable Class ForestPlotFrm
             _tabPageCurrent = .TabPages.Item(3)
             _items.Add(_tabPageCurrent, TabPage52.Name, Nothing, Nothing)
 
-            ForestTabControl.Controls.Remove(_tabPageCurrent)
+            MainTabs.Controls.Remove(_tabPageCurrent)
 
         End With
 
