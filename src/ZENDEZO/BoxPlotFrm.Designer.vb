@@ -604,7 +604,6 @@ Partial Class BoxPlotFrm
     Friend WithEvents SplitButton9 As RenlevoControls.SplitButton
     Friend WithEvents SplitButtonControl30 As RenlevoControls.SplitButton
     Friend WithEvents SplitButtonSlot29 As RenlevoControls.SplitButton
-    Friend WithEvents StoragePanelLibrary As RenlevoControls.PanelNC
     Friend WithEvents SymbolComboCmb As RenlevoControls.ComboBoxNC
     Friend WithEvents SymbolInteriorSB0 As RenlevoControls.SplitButton
     Friend WithEvents TabPage12 As System.Windows.Forms.TabPage
@@ -3140,7 +3139,6 @@ Partial Class BoxPlotFrm
         Me.StatisticsTab = New System.Windows.Forms.TabPage()
         Me.StatsPanel = New RenlevoControls.PanelNC()
         Me.StatusLabel = New RenlevoControls.LabelNC()
-        Me.StoragePanelLibrary = New RenlevoControls.PanelNC()
         Me.SubtitleLabel = New RenlevoControls.LabelNC()
         Me.SubtitlePanel = New RenlevoControls.PanelLabelTop()
         Me.SummaryPanel = New RenlevoControls.PanelNC()
@@ -5857,7 +5855,6 @@ Partial Class BoxPlotFrm
         Me.StatisticsTab.Name = "StatisticsTab"
         Me.StatsPanel.Name = "StatsPanel"
         Me.StatusLabel.Name = "StatusLabel"
-        Me.StoragePanelLibrary.Name = "StoragePanelLibrary"
         Me.SubtitleLabel.Name = "SubtitleLabel"
         Me.SubtitlePanel.Name = "SubtitlePanel"
         Me.SummaryPanel.Name = "SummaryPanel"
