@@ -329,16 +329,16 @@ Namespace Reporting
             If AppHost.Forms.GetProbCalcForm().IsProbCalcOpen Then
                 AppHost.Forms.GetProbCalcForm().Close()
             End If
-            If AppHost.Forms.GetOddsRatioForm().IsOddsRatioOpen Then
+            If AppHost.Forms.GetOddsRatioForm()._isInitialized Then
                 AppHost.Forms.GetOddsRatioForm().Close()
             End If
             If AppHost.Forms.GetSigmaForm().IsSigmaOpen Then
                 AppHost.Forms.GetSigmaForm().Close()
             End If
-            If AppHost.Forms.GetSurviveForm().IsSurviveOpen Then
+            If AppHost.Forms.GetSurviveForm()._isModified Then
                 AppHost.Forms.GetSurviveForm().Close()
             End If
-            If AppHost.Forms.GetSpreadStackDataForm().IsStackOpen Then
+            If AppHost.Forms.GetSpreadStackDataForm().IsInitialized Then
                 AppHost.Forms.GetSpreadStackDataForm().Close()
             End If
             If AppHost.Forms.GetSpreadUnStackDataForm().IsUnstackOpen Then

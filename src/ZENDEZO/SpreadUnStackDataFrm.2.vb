@@ -23,7 +23,11 @@ Partial Public NotInheritable Class SpreadUnStackDataFrm
     Friend WithEvents CheckBoxWriteNotes As RenlevoControls.CheckBoxNC
     Friend WithEvents BtnHelp As RenlevoControls.ButtonOrange
 
+    ''' <summary>True from loading until the window closes; Startup.ShutdownApplication closes it then.</summary>
+    Friend IsUnstackOpen As Boolean
+
     Private Sub HandleFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
+        IsUnstackOpen = True
         ' Scaling and the height cut are not repeatable (each run shrinks the form by MainPanel2's
         ' height again), so they run only on the first Load.
         If Not IsInitialized Then
@@ -66,6 +70,7 @@ Partial Public NotInheritable Class SpreadUnStackDataFrm
     End Sub
 
     Private Sub HandleFormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        IsUnstackOpen = False
         Dim layout As AppEnums.SelectionMode2
         ' If no button is checked, layout keeps the enum's zero value. If several are, the last
         ' check wins.
