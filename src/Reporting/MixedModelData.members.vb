@@ -8,11 +8,11 @@ Partial Module MixedModelData
     Partial Public Structure ModelState
         Dim AAPError As String
         Dim AdjustedAlpha As Double
-        Dim BasicIterMethod As Integer
+        Dim BasicIterMethod() As Factors.FactorType
         Dim BestIndex As Integer
         Dim BetaCovariance As Integer
         Dim BetaId As Integer
-        Dim BetaLnk As Integer
+        Dim BetaLnk As Factors.FactorType
         Dim BetaMissingSet As Integer
         Dim BetaVariance As Double
         Dim BlockLevels() As Integer
@@ -36,7 +36,7 @@ Partial Module MixedModelData
         Dim CorrType As Integer
         Dim CovLsMeans As Integer
         Dim CovMeanPlots As Integer
-        Dim CovStructure As Integer
+        Dim CovStructure As MatrixInfo
         Dim CovType As Integer
         Dim CovarianceGroupId As Integer
         Dim CovarianceInfo As MatrixInfo
@@ -50,7 +50,7 @@ Partial Module MixedModelData
         Dim Design As PlotStructures.MRType
         Dim DeviationType As Integer
         Dim DfMethod As Integer
-        Dim DigitCount() As Integer
+        Dim DigitCount As Integer
         Dim DigitPatterns() As String
         Dim DigitSettings() As String
         Dim DistributionIndexLink As Integer
@@ -66,12 +66,12 @@ Partial Module MixedModelData
         Dim ExtraTerms() As ModelTerm
         Dim FLevelsUsed() As Integer
         Dim Factor() As Integer
-        Dim FamilyLnk As Integer
+        Dim FamilyLnk As Factors.FactorType
         Dim FigTitInfStatIntegr As String
         Dim FileNumber As Integer
-        Dim FilterVars As Integer
+        Dim FilterVars() As Factors.FactorType
         Dim Fitting As Object
-        Dim FixedModel As LogLinearModels.MdlModelType
+        Dim FixedModel As ModelTerm
         Dim FixedTerm As ModelTerm
         Dim FlagsA() As Integer
         Dim FlagsB() As Integer
@@ -80,7 +80,7 @@ Partial Module MixedModelData
         Dim FormatStrings() As String
         Dim Formats() As String
         Dim Formatter As Object
-        Dim FrequencyVar As Integer
+        Dim FrequencyVar As Factors.FactorType
         Dim FullModel As LogLinearModels.MdlModelType
         Dim FullModelFlag As Integer
         Dim GSets() As MxM_GrType
@@ -92,7 +92,7 @@ Partial Module MixedModelData
         Dim GroupId As Integer
         Dim GroupModels() As LogLinearModels.MdlModelType
         Dim GroupVarIndex As Integer
-        Dim GroupingVar As Integer
+        Dim GroupingVar As Factors.FactorType
         Dim Groups() As MxM_GrType
         Dim GrpFactors As Integer
         Dim HasBeta As Integer
@@ -110,7 +110,7 @@ Partial Module MixedModelData
         Dim IterMethod As Integer
         Dim Iteration As Object
         Dim IterationLimit As Double
-        Dim LabelFormat As String
+        Dim LabelFormat As Integer
         Dim LabelOption As Integer
         Dim LastLikelihood As Double
         Dim Level2GroupVar As Integer
@@ -128,13 +128,13 @@ Partial Module MixedModelData
         Dim MaxLikeIndex As Integer
         Dim MaxLikePool As Integer
         Dim MaxLikelihood As Double
-        Dim MaxModels() As Integer
+        Dim MaxModels As Integer
         Dim MaxObsPerSubject As Integer
         Dim MaxRetries As Integer
         Dim MaxTries As Integer
         Dim Mdl As LogLinearModels.MdlModelType
         Dim MeanPlots As Integer
-        Dim MeanVar As Integer
+        Dim MeanVar As Factors.FactorType
         Dim MetaFileName As String
         Dim MethodId As Integer
         Dim MethodName As String
@@ -142,39 +142,39 @@ Partial Module MixedModelData
         Dim Model As LogLinearModels.MdlModelType
         Dim ModelOption As Integer
         Dim ModelTerms() As Integer
-        Dim MuLnk As Integer
+        Dim MuLnk As Factors.FactorType
         Dim MulRsp As Integer
         Dim MultipleTestFlags() As Integer
         Dim MultipleTestLabels() As String
         Dim MxMRepeated() As MxM_RepeatedType
-        Dim N() As Integer
+        Dim N As Integer
         Dim NeedComparisons As Integer
         Dim NeedPlots As Integer
         Dim NeedResiduals As Integer
         Dim NoLevels As Integer
         Dim NumCXVars As Integer
-        Dim NumColumns() As Integer
+        Dim NumColumns As Integer
         Dim NumContrastRows As Integer
-        Dim NumCorrStarts() As Integer
-        Dim NumEffectTypes() As Integer
+        Dim NumCorrStarts As Integer
+        Dim NumEffectTypes As Integer
         Dim NumEntries As Integer
         Dim NumFilterVars As Integer
         Dim NumGSets As Integer
-        Dim NumInfStatPVSSRows() As Integer
+        Dim NumInfStatPVSSRows As Integer
         Dim NumIters As Integer
         Dim NumLSMeanContOut As Integer
         Dim NumLSMeanOut As Integer
-        Dim NumLevelsDependentVar() As Integer
-        Dim NumMultipleTests() As Integer
+        Dim NumLevelsDependentVar As Integer
+        Dim NumMultipleTests As Integer
         Dim NumMxMRepeated As Integer
         Dim NumNXVars As Integer
-        Dim NumParams() As Integer
-        Dim NumParms() As Integer
+        Dim NumParams As Integer
+        Dim NumParms As Integer
         Dim NumRParms As Integer
         Dim NumRSets As Integer
-        Dim NumRandom() As Integer
+        Dim NumRandom As Integer
         Dim NumRandomTerms As Integer
-        Dim NumRepeated() As Integer
+        Dim NumRepeated As Integer
         Dim NumRow As Integer
         Dim NumSizes As Integer
         Dim NumSubjectVars As Integer
@@ -184,7 +184,7 @@ Partial Module MixedModelData
         Dim NumYVals As Integer
         Dim NumZ As Integer
         Dim OneWayPlotCount As Integer
-        Dim OneWayPlotNames As String
+        Dim OneWayPlotNames() As String
         Dim Optim As Object
         Dim OptimizationLevel As Integer
         Dim Option128 As Integer
@@ -207,8 +207,8 @@ Partial Module MixedModelData
         Dim Option88 As Integer
         Dim POptFI As Integer
         Dim POptRE As Integer
-        Dim Panel5Var As Integer
-        Dim Panel6Var As Integer
+        Dim Panel5Var As Factors.FactorType
+        Dim Panel6Var As Factors.FactorType
         Dim ParDef() As Integer
         Dim ParDefL() As Integer
         Dim Params() As Object
@@ -222,30 +222,30 @@ Partial Module MixedModelData
         Dim PoolInfo As Object
         Dim Power As Object
         Dim PowerCalc As Object
-        Dim PowerLnk As Integer
+        Dim PowerLnk As Factors.FactorType
         Dim Proc As PlotStructures.MRType
         Dim RBar As Double
         Dim RDim As Integer
         Dim RSquare As Double
-        Dim RTimes As Double
-        Dim RValues As Double
+        Dim RTimes() As Double
+        Dim RValues() As Double
         Dim RandomGroups() As MxM_GrType
         Dim RandomMdl() As LogLinearModels.MdlModelType
-        Dim RandomModels() As LogLinearModels.MdlModelType
+        Dim RandomModels() As ModelTerm
         Dim RandomTerms() As ModelTerm
         Dim Repeated() As MxM_RepeatedType
         Dim RepeatedCount As Integer
         Dim RepeatedGroupId As Integer
         Dim RepeatedIndex As Integer
-        Dim RepeatedPatterns() As String
-        Dim RepeatedTimes As Double
+        Dim RepeatedPatterns() As MxM_RepeatedType
+        Dim RepeatedTimes() As Double
         Dim ReportFormat As Integer
         Dim ReportLsMeans As Integer
         Dim ReportOption As Integer
         Dim ReportTitle As String
         Dim ResidualDf As Double
         Dim ResidualVariance As Double
-        Dim ResponseVar As Integer
+        Dim ResponseVar As Factors.FactorType
         Dim RootMSE As Double
         Dim Rows() As Object
         Dim RunOption As Integer
@@ -257,10 +257,10 @@ Partial Module MixedModelData
         Dim ScaleFactor As Double
         Dim ScaleValue As Double
         Dim ScatterPlotCount As Integer
-        Dim ScatterPlotNames As String
+        Dim ScatterPlotNames() As String
         Dim Search As Object
         Dim SectionCount As Integer
-        Dim SectionList() As String
+        Dim SectionList() As Reporting2.SectionListType
         Dim SelectionLabel As String
         Dim SelectionMode As Integer
         Dim SensAnal As Integer
@@ -286,10 +286,10 @@ Partial Module MixedModelData
         Dim ShowRunSummary As Boolean
         Dim ShowSummary As Boolean
         Dim Sigma2 As Double
-        Dim SigmaLnk As Integer
+        Dim SigmaLnk As Factors.FactorType
         Dim SingularTolerance As Double
         Dim SlopeValue As Double
-        Dim SlopeVar As Integer
+        Dim SlopeVar As Factors.FactorType
         Dim SlopeVariable As Integer
         Dim Sol() As Integer
         Dim Solver As Object
@@ -315,11 +315,11 @@ Partial Module MixedModelData
         Dim SubjectPos As Integer
         Dim SubjectVar As Factors.FactorType
         Dim SubjectVarPos As Integer
-        Dim SubjectVars As Integer
+        Dim SubjectVars() As Factors.FactorType
         Dim Subjects() As BlockInfo
         Dim TempFile As String
         Dim TermSets() As Integer
-        Dim TestOptions As Integer
+        Dim TestOptions As MatrixInfo
         Dim TestTerms As Integer
         Dim TimeValues() As Double
         Dim TimeVar As Factors.FactorType
@@ -328,11 +328,11 @@ Partial Module MixedModelData
         Dim TimeVarying As Integer
         Dim Timing As Object
         Dim TotalObs As Integer
-        Dim TotalXs() As Integer
+        Dim TotalXs As Integer
         Dim Tracker As Object
         Dim TransformOn As Integer
         Dim TwoWayPlotCount As Integer
-        Dim TwoWayPlotNames As String
+        Dim TwoWayPlotNames() As String
         Dim UseAnyEstim As Integer
         Dim UseAnyGraph As Integer
         Dim UseAnyStatTest As Integer
@@ -357,19 +357,19 @@ Partial Module MixedModelData
         Dim VarSpec As PlotStructures.MRType
         Dim VarianceGroupId As Integer
         Dim Warning As String
-        Dim WeightVar As Integer
+        Dim WeightVar As Factors.FactorType
         Dim Work As PlotStructures.MRType
         Dim XInfo As Object
         Dim XVar As Factors.FactorType
         Dim XWeights() As Double
-        Dim Xpool As Integer
+        Dim Xpool As MxM_PoolType
         Dim YPos As Integer
         Dim YVals() As Double
         Dim YVar As Factors.FactorType
         Dim YVariance As Double
         Dim ZeroTolerance As Double
         Dim ZeroValue As Double
-        Dim Zpool As Integer
+        Dim Zpool As MxM_PoolType
         Dim df As Double
         Dim ePowLN As Double
         Dim pPowLN As Double
