@@ -12,7 +12,7 @@ Partial Public NotInheritable Class ProbPlotFrm
         ' Starts True so every handled click ends with UpdatePlot. Only the group up/down cases
         ' clear it here, when the selection is already at the end of the list.
         Dim RedrawChart As Boolean = True
-        If FormLoaded Then
+        If _flagThree Then
             Dim ctlName As String = CType(d, Button).Name
             ' Case expressions are tested in order and the first match wins, so two controls with
             ' the same Name would always run the earlier case.
@@ -21,373 +21,373 @@ Partial Public NotInheritable Class ProbPlotFrm
                 ' cases further down edit. For example, Txt1 and BtnTitle both target
                 ' Labs.Title1(2), and Txt3 and BtnFootnote both target Labs.Title1(3).
                 Case Txt1.Name
-                    LastButtonCode = 101
-                    LoadFontEdit(2, 0, "", PlotParms.Labs.Title1(2), ChartForm)
+                    _operationCode = 101
+                    AxisHelper.EditTextLine(2, 0, "", _probPlot.Labs.Title1(2), FormTypeIndex)
                 Case Txt2.Name
-                    LastButtonCode = 102
-                    LoadFontEdit(2, 0, "", PlotParms.Labs.Title2(2), ChartForm)
+                    _operationCode = 102
+                    AxisHelper.EditTextLine(2, 0, "", _probPlot.Labs.Title2(2), FormTypeIndex)
                 Case Txt3.Name
-                    LastButtonCode = 103
-                    LoadFontEdit(3, 0, "", PlotParms.Labs.Title1(3), ChartForm)
+                    _operationCode = 103
+                    AxisHelper.EditTextLine(3, 0, "", _probPlot.Labs.Title1(3), FormTypeIndex)
                 Case Txt4.Name
-                    LastButtonCode = 104
-                    LoadFontEdit(3, 0, "", PlotParms.Labs.Title2(3), ChartForm)
+                    _operationCode = 104
+                    AxisHelper.EditTextLine(3, 0, "", _probPlot.Labs.Title2(3), FormTypeIndex)
                 Case Txt5.Name
-                    LastButtonCode = 105
-                    LoadFontEdit(0, 1, "", PlotParms.Labs.Title1(0), ChartForm)
+                    _operationCode = 105
+                    AxisHelper.EditTextLine(0, 1, "", _probPlot.Labs.Title1(0), FormTypeIndex)
                 Case TxtAna.Name
-                    LastButtonCode = 106
-                    LoadFontEdit(0, 1, "", PlotParms.Labs.Title2(0), ChartForm)
+                    _operationCode = 106
+                    AxisHelper.EditTextLine(0, 1, "", _probPlot.Labs.Title2(0), FormTypeIndex)
                 Case TxtFR.Name
-                    LastButtonCode = 107
-                    LoadFontEdit(1, 1, "", PlotParms.Labs.Title1(1), ChartForm)
+                    _operationCode = 107
+                    AxisHelper.EditTextLine(1, 1, "", _probPlot.Labs.Title1(1), FormTypeIndex)
                 Case TxtConf.Name
-                    LastButtonCode = 108
-                    LoadFontEdit(1, 1, "", PlotParms.Labs.Title2(1), ChartForm)
+                    _operationCode = 108
+                    AxisHelper.EditTextLine(1, 1, "", _probPlot.Labs.Title2(1), FormTypeIndex)
                 ' Axes 0 and 1 are the vertical pair and 2 and 3 the horizontal pair. This matches
                 ' the tick flags, the reset buttons and the new-line extents below.
                 Case TxtAxisLabel1.Name
-                    LastButtonCode = 109
-                    LoadFontEdit(0, 2, "", PlotParms.Axis(0).Label, ChartForm)
+                    _operationCode = 109
+                    AxisHelper.EditTextLine(0, 2, "", _probPlot.Axis(0).Label, FormTypeIndex)
                 Case TxtAxisLabel2.Name
-                    LastButtonCode = 110
-                    LoadFontEdit(1, 2, "", PlotParms.Axis(1).Label, ChartForm)
+                    _operationCode = 110
+                    AxisHelper.EditTextLine(1, 2, "", _probPlot.Axis(1).Label, FormTypeIndex)
                 Case TxtAxisLabel3.Name
-                    LastButtonCode = 111
-                    LoadFontEdit(2, 0, "", PlotParms.Axis(2).Label, ChartForm)
+                    _operationCode = 111
+                    AxisHelper.EditTextLine(2, 0, "", _probPlot.Axis(2).Label, FormTypeIndex)
                 Case TxtAxisLabel4.Name
-                    LastButtonCode = 112
-                    LoadFontEdit(3, 0, "", PlotParms.Axis(3).Label, ChartForm)
+                    _operationCode = 112
+                    AxisHelper.EditTextLine(3, 0, "", _probPlot.Axis(3).Label, FormTypeIndex)
                 Case TxtHistoB.Name
-                    LastButtonCode = 113
-                    LoadFontEdit(0, 13, "", PlotParms.Axis(0).Ref.Label, ChartForm)
+                    _operationCode = 113
+                    AxisHelper.EditTextLine(0, 13, "", _probPlot.Axis(0).Ref.Label, FormTypeIndex)
                 Case TxtHistoFill.Name
-                    LastButtonCode = 114
-                    LoadFontEdit(1, 13, "", PlotParms.Axis(1).Ref.Label, ChartForm)
+                    _operationCode = 114
+                    AxisHelper.EditTextLine(1, 13, "", _probPlot.Axis(1).Ref.Label, FormTypeIndex)
                 Case TxtMarginal.Name
-                    LastButtonCode = 115
-                    LoadFontEdit(2, 3, "", PlotParms.Axis(2).Ref.Label, ChartForm)
+                    _operationCode = 115
+                    AxisHelper.EditTextLine(2, 3, "", _probPlot.Axis(2).Ref.Label, FormTypeIndex)
                 Case TxtDensityEst.Name
-                    LastButtonCode = 116
-                    LoadFontEdit(3, 3, "", PlotParms.Axis(3).Ref.Label, ChartForm)
+                    _operationCode = 116
+                    AxisHelper.EditTextLine(3, 3, "", _probPlot.Axis(3).Ref.Label, FormTypeIndex)
                 Case TxtCheck.Name
-                    LastButtonCode = 117
-                    LoadFontEdit(2, 3, "", PlotParms.Legend.Label, ChartForm)
+                    _operationCode = 117
+                    AxisHelper.EditTextLine(2, 3, "", _probPlot.Legend.Label, FormTypeIndex)
                 Case TxtLWd1.Name
-                    LastButtonCode = 118
-                    LoadFontEdit(2, 3, "", PlotParms.Legend.Label2, ChartForm)
+                    _operationCode = 118
+                    AxisHelper.EditTextLine(2, 3, "", _probPlot.Legend.Label2, FormTypeIndex)
                 Case BtnTitle.Name
-                    LastButtonCode = 1
-                    LoadTextEdit(BtnTitle, PlotParms.Labs.Title1(2), "", ChartForm)
+                    _operationCode = 1
+                    AxisHelper.EditTextFormat(BtnTitle, _probPlot.Labs.Title1(2), "", FormTypeIndex)
                 Case BtnSubTitle.Name
-                    LastButtonCode = 2
-                    LoadTextEdit(BtnSubTitle, PlotParms.Labs.Title2(2), "", ChartForm)
+                    _operationCode = 2
+                    AxisHelper.EditTextFormat(BtnSubTitle, _probPlot.Labs.Title2(2), "", FormTypeIndex)
                 Case BtnFootnote.Name
-                    LastButtonCode = 3
-                    LoadTextEdit(BtnFootnote, PlotParms.Labs.Title1(3), "", ChartForm)
+                    _operationCode = 3
+                    AxisHelper.EditTextFormat(BtnFootnote, _probPlot.Labs.Title1(3), "", FormTypeIndex)
                 Case BtnSource.Name
-                    LastButtonCode = 4
-                    LoadTextEdit(BtnSource, PlotParms.Labs.Title2(3), "", ChartForm)
+                    _operationCode = 4
+                    AxisHelper.EditTextFormat(BtnSource, _probPlot.Labs.Title2(3), "", FormTypeIndex)
                 Case BtnAnalysis1.Name
-                    LastButtonCode = 5
-                    LoadTextEdit(BtnAnalysis1, PlotParms.Labs.Title1(0), "", ChartForm)
+                    _operationCode = 5
+                    AxisHelper.EditTextFormat(BtnAnalysis1, _probPlot.Labs.Title1(0), "", FormTypeIndex)
                 Case BtnAnalysis2.Name
-                    LastButtonCode = 6
-                    LoadTextEdit(BtnAnalysis2, PlotParms.Labs.Title2(0), "", ChartForm)
+                    _operationCode = 6
+                    AxisHelper.EditTextFormat(BtnAnalysis2, _probPlot.Labs.Title2(0), "", FormTypeIndex)
                 Case BtnAnalysis3.Name
-                    LastButtonCode = 7
-                    LoadTextEdit(BtnAnalysis3, PlotParms.Labs.Title1(1), "", ChartForm)
+                    _operationCode = 7
+                    AxisHelper.EditTextFormat(BtnAnalysis3, _probPlot.Labs.Title1(1), "", FormTypeIndex)
                 Case BtnAnalysis4.Name
-                    LastButtonCode = 8
-                    LoadTextEdit(BtnAnalysis4, PlotParms.Labs.Title2(1), "", ChartForm)
+                    _operationCode = 8
+                    AxisHelper.EditTextFormat(BtnAnalysis4, _probPlot.Labs.Title2(1), "", FormTypeIndex)
                 Case BtnLegendLabel.Name
-                    LastButtonCode = 9
-                    LoadTextEdit(BtnLegendLabel, PlotParms.Legend.Label, "", ChartForm)
+                    _operationCode = 9
+                    AxisHelper.EditTextFormat(BtnLegendLabel, _probPlot.Legend.Label, "", FormTypeIndex)
                 Case BtnLegendLabel2.Name
                     ' 34 is taken out of the 1 to 42 run here. The next case continues the run at
                     ' 10.
-                    LastButtonCode = 34
-                    LoadTextEdit(BtnLegendLabel2, PlotParms.Legend.Label2, "", ChartForm)
+                    _operationCode = 34
+                    AxisHelper.EditTextFormat(BtnLegendLabel2, _probPlot.Legend.Label2, "", FormTypeIndex)
                 Case BtnAxisRef1.Name
-                    LastButtonCode = 10
-                    LoadTextEdit(BtnAxisRef1, PlotParms.Axis(0).Ref.Label, "", ChartForm)
+                    _operationCode = 10
+                    AxisHelper.EditTextFormat(BtnAxisRef1, _probPlot.Axis(0).Ref.Label, "", FormTypeIndex)
                 Case BtnAxisRef2.Name
-                    LastButtonCode = 11
-                    LoadTextEdit(BtnAxisRef2, PlotParms.Axis(1).Ref.Label, "", ChartForm)
+                    _operationCode = 11
+                    AxisHelper.EditTextFormat(BtnAxisRef2, _probPlot.Axis(1).Ref.Label, "", FormTypeIndex)
                 Case BtnAxisRef3.Name
-                    LastButtonCode = 12
-                    LoadTextEdit(BtnAxisRef3, PlotParms.Axis(2).Ref.Label, "", ChartForm)
+                    _operationCode = 12
+                    AxisHelper.EditTextFormat(BtnAxisRef3, _probPlot.Axis(2).Ref.Label, "", FormTypeIndex)
                 Case BtnAxisRef4.Name
-                    LastButtonCode = 13
-                    LoadTextEdit(BtnAxisRef4, PlotParms.Axis(3).Ref.Label, "", ChartForm)
+                    _operationCode = 13
+                    AxisHelper.EditTextFormat(BtnAxisRef4, _probPlot.Axis(3).Ref.Label, "", FormTypeIndex)
                 Case BtnAxisLabel1.Name
-                    LastButtonCode = 14
-                    LoadTextEdit(BtnAxisLabel1, PlotParms.Axis(0).Label, "", ChartForm)
+                    _operationCode = 14
+                    AxisHelper.EditTextFormat(BtnAxisLabel1, _probPlot.Axis(0).Label, "", FormTypeIndex)
                 Case BtnAxisLabel2.Name
-                    LastButtonCode = 15
-                    LoadTextEdit(BtnAxisLabel2, PlotParms.Axis(1).Label, "", ChartForm)
+                    _operationCode = 15
+                    AxisHelper.EditTextFormat(BtnAxisLabel2, _probPlot.Axis(1).Label, "", FormTypeIndex)
                 Case BtnAxisLabel3.Name
-                    LastButtonCode = 16
-                    LoadTextEdit(BtnAxisLabel3, PlotParms.Axis(2).Label, "", ChartForm)
+                    _operationCode = 16
+                    AxisHelper.EditTextFormat(BtnAxisLabel3, _probPlot.Axis(2).Label, "", FormTypeIndex)
                 Case BtnAxisLabel4.Name
-                    LastButtonCode = 17
-                    LoadTextEdit(BtnAxisLabel4, PlotParms.Axis(3).Label, "", ChartForm)
+                    _operationCode = 17
+                    AxisHelper.EditTextFormat(BtnAxisLabel4, _probPlot.Axis(3).Label, "", FormTypeIndex)
                 Case BtnGroupTitle.Name
-                    LastButtonCode = 18
-                    LoadTextEdit(BtnGroupTitle, PlotParms.Legend.GLab(0).TxT, "", ChartForm)
+                    _operationCode = 18
+                    AxisHelper.EditTextFormat(BtnGroupTitle, _probPlot.Legend.GLab(0).TxT, "", FormTypeIndex)
                 Case BtnGroupTitleFont.Name
-                    LastButtonCode = 19
-                    LoadFontEdit(2, 3, "", PlotParms.Legend.GLab(0).TxT, ChartForm)
+                    _operationCode = 19
+                    AxisHelper.EditTextLine(2, 3, "", _probPlot.Legend.GLab(0).TxT, FormTypeIndex)
                 Case BtnGroupEntryFont.Name
-                    LastButtonCode = 20
+                    _operationCode = 20
                     ' List boxes are zero-based and the order arrays one-based, hence
                     ' SelectedIndex + 1. Grp is the GLab slot of the entry shown at that row, not
                     ' the row itself; slot 0 holds the group title.
-                    Dim Grp As Integer = PlotParms.Legend.GroupOrder(LstGroups.SelectedIndex + 1)
-                    LoadFontEdit(2, 3, "" & Grp.ToString & "", PlotParms.Legend.GLab(Grp).TxT, ChartForm)
+                    Dim Grp As Integer = _probPlot.Legend.GroupOrder(LstGroups.SelectedIndex + 1)
+                    AxisHelper.EditTextLine(2, 3, "" & Grp.ToString & "", _probPlot.Legend.GLab(Grp).TxT, FormTypeIndex)
                 Case BtnGroupEntry.Name
-                    LastButtonCode = 21
-                    Dim Grp As Integer = PlotParms.Legend.GroupOrder(LstGroups.SelectedIndex + 1)
-                    LoadTextEdit(BtnGroupEntry, PlotParms.Legend.GLab(Grp).TxT, "" & Grp.ToString & "", ChartForm)
+                    _operationCode = 21
+                    Dim Grp As Integer = _probPlot.Legend.GroupOrder(LstGroups.SelectedIndex + 1)
+                    AxisHelper.EditTextFormat(BtnGroupEntry, _probPlot.Legend.GLab(Grp).TxT, "" & Grp.ToString & "", FormTypeIndex)
                 Case BtnTrendTitle.Name
-                    LastButtonCode = 22
-                    LoadTextEdit(BtnTrendTitle, PlotParms.Legend.TLab(0).TxT, "" & TrendName & "", ChartForm)
+                    _operationCode = 22
+                    AxisHelper.EditTextFormat(BtnTrendTitle, _probPlot.Legend.TLab(0).TxT, "" & TrendName & "", FormTypeIndex)
                 Case BtnTrendEntry.Name
-                    LastButtonCode = 23
-                    Dim Trend As Integer = TrendOrder(LstTrends.SelectedIndex + 1)
-                    LoadTextEdit(BtnTrendEntry, PlotParms.Legend.TLab(Trend).TxT, "" & TrendName & "" & TrendLabels(Trend) & "", ChartForm)
+                    _operationCode = 23
+                    Dim Trend As Integer = _groupIndexMap(LstTrends.SelectedIndex + 1)
+                    AxisHelper.EditTextFormat(BtnTrendEntry, _probPlot.Legend.TLab(Trend).TxT, "" & TrendName & "" & TrendLabels(Trend) & "", FormTypeIndex)
                 Case BtnTrendTitleFont.Name
-                    LastButtonCode = 24
-                    LoadFontEdit(2, 3, "" & TrendName & "", PlotParms.Legend.TLab(0).TxT, ChartForm)
+                    _operationCode = 24
+                    AxisHelper.EditTextLine(2, 3, "" & TrendName & "", _probPlot.Legend.TLab(0).TxT, FormTypeIndex)
                 Case BtnTrendEntryFont.Name
-                    LastButtonCode = 25
-                    Dim Trend As Integer = TrendOrder(LstTrends.SelectedIndex + 1)
-                    LoadFontEdit(2, 3, "" & TrendName & "" & TrendLabels(Trend) & "", PlotParms.Legend.TLab(Trend).TxT, ChartForm)
+                    _operationCode = 25
+                    Dim Trend As Integer = _groupIndexMap(LstTrends.SelectedIndex + 1)
+                    AxisHelper.EditTextLine(2, 3, "" & TrendName & "" & TrendLabels(Trend) & "", _probPlot.Legend.TLab(Trend).TxT, FormTypeIndex)
                 Case BtnVarTitle.Name
-                    LastButtonCode = 26
-                    LoadTextEdit(BtnVarTitle, PlotParms.Legend.VLab(0).TxT, "", ChartForm)
+                    _operationCode = 26
+                    AxisHelper.EditTextFormat(BtnVarTitle, _probPlot.Legend.VLab(0).TxT, "", FormTypeIndex)
                 Case BtnVarEntry.Name
-                    LastButtonCode = 27
-                    Dim Var As Integer = VarOrder(LstVars.SelectedIndex + 1)
-                    LoadTextEdit(BtnVarEntry, PlotParms.Legend.VLab(Var).TxT, "" & Var.ToString & "", ChartForm)
+                    _operationCode = 27
+                    Dim Var As Integer = _vLabIndexes(LstVars.SelectedIndex + 1)
+                    AxisHelper.EditTextFormat(BtnVarEntry, _probPlot.Legend.VLab(Var).TxT, "" & Var.ToString & "", FormTypeIndex)
                 Case BtnVarTitleFont.Name
-                    LastButtonCode = 28
-                    LoadFontEdit(2, 3, "", PlotParms.Legend.VLab(0).TxT, ChartForm)
+                    _operationCode = 28
+                    AxisHelper.EditTextLine(2, 3, "", _probPlot.Legend.VLab(0).TxT, FormTypeIndex)
                 Case BtnVarEntryFont.Name
-                    LastButtonCode = 29
-                    Dim Var As Integer = VarOrder(LstVars.SelectedIndex + 1)
-                    LoadFontEdit(2, 3, "" & Var.ToString & "", PlotParms.Legend.VLab(Var).TxT, ChartForm)
+                    _operationCode = 29
+                    Dim Var As Integer = _vLabIndexes(LstVars.SelectedIndex + 1)
+                    AxisHelper.EditTextLine(2, 3, "" & Var.ToString & "", _probPlot.Legend.VLab(Var).TxT, FormTypeIndex)
                 Case BtnSymTitle.Name
-                    LastButtonCode = 30
-                    LoadTextEdit(BtnSymTitle, PlotParms.Legend.SLab(0).TxT, "", ChartForm)
+                    _operationCode = 30
+                    AxisHelper.EditTextFormat(BtnSymTitle, _probPlot.Legend.SLab(0).TxT, "", FormTypeIndex)
                 Case BtnSymEntry.Name
-                    LastButtonCode = 31
-                    Dim Sym As Integer = SymOrder(LstSymRefs.SelectedIndex + 1)
-                    LoadTextEdit(BtnSymEntry, PlotParms.Legend.SLab(Sym).TxT, "" & Sym.ToString & "", ChartForm)
+                    _operationCode = 31
+                    Dim Sym As Integer = _sLabIndexes(LstSymRefs.SelectedIndex + 1)
+                    AxisHelper.EditTextFormat(BtnSymEntry, _probPlot.Legend.SLab(Sym).TxT, "" & Sym.ToString & "", FormTypeIndex)
                 Case BtnSymTitleFont.Name
-                    LastButtonCode = 32
-                    LoadFontEdit(2, 3, "", PlotParms.Legend.SLab(0).TxT, ChartForm)
+                    _operationCode = 32
+                    AxisHelper.EditTextLine(2, 3, "", _probPlot.Legend.SLab(0).TxT, FormTypeIndex)
                 Case BtnSymEntryFont.Name
-                    LastButtonCode = 33
-                    Dim Sym As Integer = SymOrder(LstSymRefs.SelectedIndex + 1)
-                    LoadFontEdit(2, 3, "" & Sym.ToString & "", PlotParms.Legend.SLab(Sym).TxT, ChartForm)
+                    _operationCode = 33
+                    Dim Sym As Integer = _sLabIndexes(LstSymRefs.SelectedIndex + 1)
+                    AxisHelper.EditTextLine(2, 3, "" & Sym.ToString & "", _probPlot.Legend.SLab(Sym).TxT, FormTypeIndex)
                 Case BtnGroupLegendTitle.Name
-                    LastButtonCode = 35
-                    Dim Grp As Integer = PlotParms.Legend.GroupOrder(LstGroups.SelectedIndex + 1)
-                    LoadTextEdit(BtnGroupLegendTitle, PlotParms.Legend.GLab(Grp).Title, "", ChartForm)
+                    _operationCode = 35
+                    Dim Grp As Integer = _probPlot.Legend.GroupOrder(LstGroups.SelectedIndex + 1)
+                    AxisHelper.EditTextFormat(BtnGroupLegendTitle, _probPlot.Legend.GLab(Grp).Title, "", FormTypeIndex)
                 Case BtnGroupLegendTitleFont.Name
-                    LastButtonCode = 36
-                    Dim Grp As Integer = PlotParms.Legend.GroupOrder(LstGroups.SelectedIndex + 1)
-                    LoadFontEdit(2, 3, "" & Grp.ToString & "", PlotParms.Legend.GLab(Grp).Title, ChartForm)
+                    _operationCode = 36
+                    Dim Grp As Integer = _probPlot.Legend.GroupOrder(LstGroups.SelectedIndex + 1)
+                    AxisHelper.EditTextLine(2, 3, "" & Grp.ToString & "", _probPlot.Legend.GLab(Grp).Title, FormTypeIndex)
                 Case BtnTrendLegendTitle.Name
-                    LastButtonCode = 37
-                    Dim Trend As Integer = TrendOrder(LstTrends.SelectedIndex + 1)
-                    LoadTextEdit(BtnTrendLegendTitle, PlotParms.Legend.TLab(Trend).Title, "", ChartForm)
+                    _operationCode = 37
+                    Dim Trend As Integer = _groupIndexMap(LstTrends.SelectedIndex + 1)
+                    AxisHelper.EditTextFormat(BtnTrendLegendTitle, _probPlot.Legend.TLab(Trend).Title, "", FormTypeIndex)
                 Case BtnTrendLegendTitleFont.Name
-                    LastButtonCode = 38
-                    Dim Trend As Integer = TrendOrder(LstTrends.SelectedIndex + 1)
-                    LoadFontEdit(2, 3, "" & TrendName & "" & Trend.ToString & "", PlotParms.Legend.TLab(Trend).Title, ChartForm)
+                    _operationCode = 38
+                    Dim Trend As Integer = _groupIndexMap(LstTrends.SelectedIndex + 1)
+                    AxisHelper.EditTextLine(2, 3, "" & TrendName & "" & Trend.ToString & "", _probPlot.Legend.TLab(Trend).Title, FormTypeIndex)
                 Case BtnVarLegendTitle.Name
-                    LastButtonCode = 39
-                    Dim Var As Integer = VarOrder(LstVars.SelectedIndex + 1)
-                    LoadTextEdit(BtnVarLegendTitle, PlotParms.Legend.VLab(Var).Title, "", ChartForm)
+                    _operationCode = 39
+                    Dim Var As Integer = _vLabIndexes(LstVars.SelectedIndex + 1)
+                    AxisHelper.EditTextFormat(BtnVarLegendTitle, _probPlot.Legend.VLab(Var).Title, "", FormTypeIndex)
                 Case BtnVarLegendTitleFont.Name
-                    LastButtonCode = 40
-                    Dim Var As Integer = VarOrder(LstVars.SelectedIndex + 1)
-                    LoadFontEdit(2, 3, "" & Var.ToString & "", PlotParms.Legend.VLab(Var).Title, ChartForm)
+                    _operationCode = 40
+                    Dim Var As Integer = _vLabIndexes(LstVars.SelectedIndex + 1)
+                    AxisHelper.EditTextLine(2, 3, "" & Var.ToString & "", _probPlot.Legend.VLab(Var).Title, FormTypeIndex)
                 Case BtnSymLegendTitle.Name
-                    LastButtonCode = 41
-                    Dim Sym As Integer = SymOrder(LstSymRefs.SelectedIndex + 1)
-                    LoadTextEdit(BtnSymLegendTitle, PlotParms.Legend.SLab(Sym).Title, "", ChartForm)
+                    _operationCode = 41
+                    Dim Sym As Integer = _sLabIndexes(LstSymRefs.SelectedIndex + 1)
+                    AxisHelper.EditTextFormat(BtnSymLegendTitle, _probPlot.Legend.SLab(Sym).Title, "", FormTypeIndex)
                 Case BtnSymLegendTitleFont.Name
-                    LastButtonCode = 42
-                    Dim Sym As Integer = SymOrder(LstSymRefs.SelectedIndex + 1)
-                    LoadFontEdit(2, 3, "" & Sym.ToString & "", PlotParms.Legend.SLab(Sym).Title, ChartForm)
+                    _operationCode = 42
+                    Dim Sym As Integer = _sLabIndexes(LstSymRefs.SelectedIndex + 1)
+                    AxisHelper.EditTextLine(2, 3, "" & Sym.ToString & "", _probPlot.Legend.SLab(Sym).Title, FormTypeIndex)
                 Case BtnTickV1Major.Name
-                    LastButtonCode = 201
+                    _operationCode = 201
                     ' The second-to-last argument is 0 for the vertical axes (0, 1) and 1 for the
                     ' horizontal axes (2, 3).
-                    LoadTickEdit(0, BtnTickV1Major, PlotParms.Axis(0).Line, PlotParms.Axis(0).TickMajor, "", 0, ChartForm)
+                    LoadTickEdit(0, BtnTickV1Major, _probPlot.Axis(0).Line, _probPlot.Axis(0).TickMajor, "", 0, FormTypeIndex)
                 Case BtnTickV1Minor.Name
-                    LastButtonCode = 202
-                    LoadTickEdit(0, BtnTickV1Minor, PlotParms.Axis(0).Line, PlotParms.Axis(0).TickMinor, "", 0, ChartForm)
+                    _operationCode = 202
+                    LoadTickEdit(0, BtnTickV1Minor, _probPlot.Axis(0).Line, _probPlot.Axis(0).TickMinor, "", 0, FormTypeIndex)
                 Case BtnTickV2Major.Name
-                    LastButtonCode = 203
-                    LoadTickEdit(0, BtnTickV2Major, PlotParms.Axis(1).Line, PlotParms.Axis(1).TickMajor, "", 0, ChartForm)
+                    _operationCode = 203
+                    LoadTickEdit(0, BtnTickV2Major, _probPlot.Axis(1).Line, _probPlot.Axis(1).TickMajor, "", 0, FormTypeIndex)
                 Case BtnTickV2Minor.Name
-                    LastButtonCode = 204
-                    LoadTickEdit(0, BtnTickV2Minor, PlotParms.Axis(1).Line, PlotParms.Axis(1).TickMinor, "", 0, ChartForm)
+                    _operationCode = 204
+                    LoadTickEdit(0, BtnTickV2Minor, _probPlot.Axis(1).Line, _probPlot.Axis(1).TickMinor, "", 0, FormTypeIndex)
                 Case BtnTickH1Major.Name
-                    LastButtonCode = 205
-                    LoadTickEdit(0, BtnTickH1Major, PlotParms.Axis(2).Line, PlotParms.Axis(2).TickMajor, "", 1, ChartForm)
+                    _operationCode = 205
+                    LoadTickEdit(0, BtnTickH1Major, _probPlot.Axis(2).Line, _probPlot.Axis(2).TickMajor, "", 1, FormTypeIndex)
                 Case BtnTickH1Minor.Name
-                    LastButtonCode = 206
-                    LoadTickEdit(0, BtnTickH1Minor, PlotParms.Axis(2).Line, PlotParms.Axis(2).TickMinor, "", 1, ChartForm)
+                    _operationCode = 206
+                    LoadTickEdit(0, BtnTickH1Minor, _probPlot.Axis(2).Line, _probPlot.Axis(2).TickMinor, "", 1, FormTypeIndex)
                 Case BtnTickH2Major.Name
-                    LastButtonCode = 207
-                    LoadTickEdit(0, BtnTickH2Major, PlotParms.Axis(3).Line, PlotParms.Axis(3).TickMajor, "", 1, ChartForm)
+                    _operationCode = 207
+                    LoadTickEdit(0, BtnTickH2Major, _probPlot.Axis(3).Line, _probPlot.Axis(3).TickMajor, "", 1, FormTypeIndex)
                 Case BtnTickH2Minor.Name
-                    LastButtonCode = 208
-                    LoadTickEdit(0, BtnTickH2Minor, PlotParms.Axis(3).Line, PlotParms.Axis(3).TickMinor, "", 1, ChartForm)
+                    _operationCode = 208
+                    LoadTickEdit(0, BtnTickH2Minor, _probPlot.Axis(3).Line, _probPlot.Axis(3).TickMinor, "", 1, FormTypeIndex)
                 ' Both reset buttons of a pair run the same action and share one code.
                 Case BtnResetHorz1.Name, BtnResetHorz2.Name
-                    LastButtonCode = 217
-                    ResetAxisPair(PlotParms.Axis(2), PlotParms.Axis(3), HorzSetting1, HorzSetting2, "", ChartForm)
+                    _operationCode = 217
+                    ResetAxisPair(_probPlot.Axis(2), _probPlot.Axis(3), HorzSetting1, HorzSetting2, "", FormTypeIndex)
                 Case BtnResetVert1.Name, BtnResetVert2.Name
-                    LastButtonCode = 218
-                    CreateLines(PlotParms.Axis(0), PlotParms.Axis(1), VertSetting1, VertSetting2, "", ChartForm, False)
+                    _operationCode = 218
+                    CreateLines(_probPlot.Axis(0), _probPlot.Axis(1), VertSetting1, VertSetting2, "", FormTypeIndex, False)
                 Case BtnMeta1.Name
-                    LastButtonCode = 219
-                    SetMetaInfo(PlotParms.Meta, "", ChartForm)
+                    _operationCode = 219
+                    SetMetaInfo(_probPlot.Meta, "", FormTypeIndex)
                 ' Same editor and target as BtnMeta1; only the recorded code differs.
                 Case BtnMeta2.Name
-                    LastButtonCode = 220
-                    SetMetaInfo(PlotParms.Meta, "", ChartForm)
+                    _operationCode = 220
+                    SetMetaInfo(_probPlot.Meta, "", FormTypeIndex)
                 Case BtnFormat1.Name
-                    LastButtonCode = 230
-                    LoadFormatEdit("", PlotParms.Axis(0).Ref.Format, ChartForm)
+                    _operationCode = 230
+                    LoadFormatEdit("", _probPlot.Axis(0).Ref.Format, FormTypeIndex)
                 Case BtnFormat2.Name
-                    LastButtonCode = 231
-                    LoadFormatEdit("", PlotParms.Axis(1).Ref.Format, ChartForm)
+                    _operationCode = 231
+                    LoadFormatEdit("", _probPlot.Axis(1).Ref.Format, FormTypeIndex)
                 Case BtnFormat3.Name
-                    LastButtonCode = 232
-                    LoadFormatEdit("", PlotParms.Axis(2).Ref.Format, ChartForm)
+                    _operationCode = 232
+                    LoadFormatEdit("", _probPlot.Axis(2).Ref.Format, FormTypeIndex)
                 Case BtnFormat4.Name
-                    LastButtonCode = 233
-                    LoadFormatEdit("", PlotParms.Axis(3).Ref.Format, ChartForm)
+                    _operationCode = 233
+                    LoadFormatEdit("", _probPlot.Axis(3).Ref.Format, FormTypeIndex)
                 Case BtnBoxVert.Name
-                    LastButtonCode = 313
-                    LoadBoxEdit("", BtnBoxVert, PlotParms.BorderBoxVert, ChartForm)
+                    _operationCode = 313
+                    LoadBoxEdit("", BtnBoxVert, _probPlot.BorderBoxVert, FormTypeIndex)
                 Case BtnBoxHort.Name
-                    LastButtonCode = 314
-                    LoadBoxEdit("", BtnBoxHort, PlotParms.BorderBoxHort, ChartForm)
+                    _operationCode = 314
+                    LoadBoxEdit("", BtnBoxHort, _probPlot.BorderBoxHort, FormTypeIndex)
                 Case BtnDotVert.Name
-                    LastButtonCode = 315
-                    LoadDotEdit("", BtnDotVert, PlotParms.BorderDotVert, ChartForm)
+                    _operationCode = 315
+                    LoadDotEdit("", BtnDotVert, _probPlot.BorderDotVert, FormTypeIndex)
                 Case BtnDotHort.Name
-                    LastButtonCode = 316
-                    LoadDotEdit("", BtnDotHort, PlotParms.BorderDotHort, ChartForm)
+                    _operationCode = 316
+                    LoadDotEdit("", BtnDotHort, _probPlot.BorderDotHort, FormTypeIndex)
                 Case BtnComment.Name
-                    LastButtonCode = 321
-                    LoadTextEdit(BtnComment, PlotParms.Labs.Comments(LstComments.SelectedIndex + 1), "", ChartForm)
+                    _operationCode = 321
+                    AxisHelper.EditTextFormat(BtnComment, _probPlot.Labs.Comments(LstComments.SelectedIndex + 1), "", FormTypeIndex)
                 Case _btnHistoVert.Name
-                    LastButtonCode = 324
-                    LoadHistoEdit("", _btnHistoVert, PlotParms.BorderHistoVert, ChartForm)
+                    _operationCode = 324
+                    LoadHistoEdit("", _btnHistoVert, _probPlot.BorderHistoVert, FormTypeIndex)
                 Case _btnHistoHort.Name
-                    LastButtonCode = 325
-                    LoadHistoEdit("", _btnHistoHort, PlotParms.BorderHistoHort, ChartForm)
+                    _operationCode = 325
+                    LoadHistoEdit("", _btnHistoHort, _probPlot.BorderHistoHort, FormTypeIndex)
                 Case _btnDTraceVert.Name
-                    LastButtonCode = 326
-                    LoadDTraceEdit("", _btnDTraceVert, PlotParms.BorderDTraceVert, ChartForm)
+                    _operationCode = 326
+                    LoadDTraceEdit("", _btnDTraceVert, _probPlot.BorderDTraceVert, FormTypeIndex)
                 Case _btnDTraceHort.Name
-                    LastButtonCode = 327
-                    LoadDTraceEdit("", _btnDTraceHort, PlotParms.BorderDTraceHort, ChartForm)
+                    _operationCode = 327
+                    LoadDTraceEdit("", _btnDTraceHort, _probPlot.BorderDTraceHort, FormTypeIndex)
                 Case BtnDataLabel.Name
-                    LastButtonCode = 461
-                    LoadTextEdit(BtnDataLabel, PlotParms.DataLabel, "", ChartForm)
+                    _operationCode = 461
+                    AxisHelper.EditTextFormat(BtnDataLabel, _probPlot.DataLabel, "", FormTypeIndex)
                 Case BtnDataLabelFont.Name
-                    LastButtonCode = 462
-                    LoadFontEdit(3, 3, "", PlotParms.DataLabel, ChartForm)
+                    _operationCode = 462
+                    AxisHelper.EditTextLine(3, 3, "", _probPlot.DataLabel, FormTypeIndex)
                 Case _btnSymbols.Name
-                    LastButtonCode = 600
+                    _operationCode = 600
                     ' Copied from the defaults before the editor opens, as the existing note says,
                     ' so MakeChart sees one value.
-                    PlotParms.Symbols.ShowRadiusPct = DefaultParms.SPL.ShowRadiusPct 'Set them all the same for MakeChart
-                    LoadSymbolEdit("Data Labels on Graph", PlotParms.Symbols, ChartForm)
+                    _probPlot.Symbols.ShowRadiusPct = DefaultParms.SPL.ShowRadiusPct 'Set them all the same for MakeChart
+                    LoadSymbolEdit("Data Labels on Graph", _probPlot.Symbols, FormTypeIndex)
                 Case BtnRegLine.Name
-                    LastButtonCode = 601
-                    LoadLineEdit("Regr Line", PlotParms.RegLine.Line, PlotParms.RegLine.LineAddEnds, True, "", Enums._SourceType.Symbols, SymbolLineDefault(PlotParms.Symbols), ChartForm, False, 0)
+                    _operationCode = 601
+                    LoadLineEdit("Regr Line", _probPlot.RegLine.Line, _probPlot.RegLine.LineAddEnds, True, "", Enums._SourceType.Symbols, SymbolLineDefault(_probPlot.Symbols), FormTypeIndex, False, 0)
                 Case BtnResidLine.Name
-                    LastButtonCode = 602
-                    LoadLineEdit("Residual Line", PlotParms.ResidLine.Line, PlotParms.ResidLine.LineAddEnds, True, "", Enums._SourceType.Symbols, SymbolLineDefault(PlotParms.Symbols), ChartForm, False, 0)
+                    _operationCode = 602
+                    LoadLineEdit("Residual Line", _probPlot.ResidLine.Line, _probPlot.ResidLine.LineAddEnds, True, "", Enums._SourceType.Symbols, SymbolLineDefault(_probPlot.Symbols), FormTypeIndex, False, 0)
                 Case BtnCLInd.Name
-                    LastButtonCode = 604
-                    LoadLineEdit("CL Ind", PlotParms.CLInd.Line, PlotParms.CLInd.LineAddEnds, True, "", Enums._SourceType.Symbols, SymbolLineDefault(PlotParms.Symbols), ChartForm, False, 0)
+                    _operationCode = 604
+                    LoadLineEdit("CL Ind", _probPlot.CLInd.Line, _probPlot.CLInd.LineAddEnds, True, "", Enums._SourceType.Symbols, SymbolLineDefault(_probPlot.Symbols), FormTypeIndex, False, 0)
                 ' Line(1..NumLines) hold the plot lines. The new line spans the reference range of
                 ' axis 2 in X and axis 0 in Y, stored as strings.
                 Case BtnAddLine.Name 'Add to the Plot
-                    PlotParms.NumLines = PlotParms.NumLines + 1
-                    ReDim Preserve PlotParms.Line(PlotParms.NumLines)
-                    With PlotParms.Line(PlotParms.NumLines)
+                    _probPlot.NumLines = _probPlot.NumLines + 1
+                    ReDim Preserve _probPlot.Line(_probPlot.NumLines)
+                    With _probPlot.Line(_probPlot.NumLines)
                         .Active = 1
-                        .X1 = CStr(PlotParms.Axis(2).Ref.Minimum)
-                        .X2 = CStr(PlotParms.Axis(2).Ref.Maximum)
-                        .Y1 = CStr(PlotParms.Axis(0).Ref.Minimum)
-                        .Y2 = CStr(PlotParms.Axis(0).Ref.Maximum)
+                        .X1 = CStr(_probPlot.Axis(2).Ref.Minimum)
+                        .X2 = CStr(_probPlot.Axis(2).Ref.Maximum)
+                        .Y1 = CStr(_probPlot.Axis(0).Ref.Minimum)
+                        .Y2 = CStr(_probPlot.Axis(0).Ref.Maximum)
                         ' Starts with the style of the previous line. When the first line is
                         ' added, that is element 0.
-                        .Line = CType(PlotParms.Line(PlotParms.NumLines - 1).Line.Clone, LineGroupsStructure) 'Use previous one as starting points
+                        .Line = CType(_probPlot.Line(_probPlot.NumLines - 1).Line.Clone, LineGroupsStructure) 'Use previous one as starting points
                     End With
                     ' VLab layout: slot 0 is the title, 1..NumLines are one entry per line, and
                     ' the NumExtraLines entries follow. The copy is needed because the ReDim below
                     ' has no Preserve and clears the array.
-                    Dim NumSave As Integer = PlotParms.Legend.NumVLab
+                    Dim NumSave As Integer = _probPlot.Legend.NumVLab
                     Dim VLabSave(NumSave) As LegendGroupType
-                    For Ctr As Integer = 0 To PlotParms.Legend.NumVLab
-                        VLabSave(Ctr) = CType(PlotParms.Legend.VLab(Ctr).Clone, LegendGroupType) 'Save the Vert stuff
+                    For Ctr As Integer = 0 To _probPlot.Legend.NumVLab
+                        VLabSave(Ctr) = CType(_probPlot.Legend.VLab(Ctr).Clone, LegendGroupType) 'Save the Vert stuff
                     Next
                     ' Example: NumLines goes from 3 to 4 with 2 extra lines. The old slots are 0
                     ' to 5 and NumVLab becomes 6. Slots 0 to 3 are copied back, slot 4 gets a new
                     ' label, and slots 5 and 6 take the old 4 and 5.
-                    PlotParms.Legend.NumVLab = PlotParms.NumLines + PlotParms.NumExtraLines
-                    ReDim PlotParms.Legend.VLab(PlotParms.Legend.NumVLab)
+                    _probPlot.Legend.NumVLab = _probPlot.NumLines + _probPlot.NumExtraLines
+                    ReDim _probPlot.Legend.VLab(_probPlot.Legend.NumVLab)
                     Dim Element As Integer = 0
-                    For Ctr As Integer = 0 To PlotParms.NumLines
-                        If Ctr < PlotParms.NumLines Then
-                            PlotParms.Legend.VLab(Ctr) = CType(VLabSave(Ctr).Clone, LegendGroupType) 'Have to use VLabSave - Lab gets lost
+                    For Ctr As Integer = 0 To _probPlot.NumLines
+                        If Ctr < _probPlot.NumLines Then
+                            _probPlot.Legend.VLab(Ctr) = CType(VLabSave(Ctr).Clone, LegendGroupType) 'Have to use VLabSave - Lab gets lost
                         Else
-                            NewTxtLines(3, PlotParms.NumLines, PlotParms.Legend.VLab(Ctr))
+                            NewTxtLines(3, _probPlot.NumLines, _probPlot.Legend.VLab(Ctr))
                         End If
                         Element = Element + 1
                     Next
                     ' This shift by one assumes the old NumVLab was the old NumLines +
                     ' NumExtraLines. Otherwise it reads the wrong saved slots, or runs past
                     ' VLabSave.
-                    For Ctr As Integer = 1 To PlotParms.NumExtraLines
-                        PlotParms.Legend.VLab(Ctr + PlotParms.NumLines) = CType(VLabSave(Ctr + PlotParms.NumLines - 1).Clone, LegendGroupType)
+                    For Ctr As Integer = 1 To _probPlot.NumExtraLines
+                        _probPlot.Legend.VLab(Ctr + _probPlot.NumLines) = CType(VLabSave(Ctr + _probPlot.NumLines - 1).Clone, LegendGroupType)
                     Next
                     ' NumLines - 1 is the zero-based list position of the new line, the reverse of
                     ' the SelectedIndex + 1 used elsewhere.
-                    InitializeLines(PlotParms.NumLines - 1)
-                    InitializeLineDraws(PlotParms.NumLines - 1)
+                    InitializeLines(_probPlot.NumLines - 1)
+                    InitializeLineDraws(_probPlot.NumLines - 1)
                 Case BtnDeleteLine.Name 'Delete from the Plot
                     ' The delete is skipped while only one line exists, so at least one line
                     ' always remains. Only Line and VLab are touched here.
                     Dim Ctr As Integer = LstLines.SelectedIndex + 1
-                    If PlotParms.NumLines > 1 And Ctr >= 0 Then 'Do we have more than one
-                        CopyOver(PlotParms.NumLines, Ctr, PlotParms.Line)
-                        CopyOver(PlotParms.Legend.NumVLab, Ctr, PlotParms.Legend.VLab)
-                        InitializeLines(PlotParms.NumLines - 1)
-                        InitializeLineDraws(PlotParms.NumLines - 1)
+                    If _probPlot.NumLines > 1 And Ctr >= 0 Then 'Do we have more than one
+                        CopyOver(_probPlot.NumLines, Ctr, _probPlot.Line)
+                        CopyOver(_probPlot.Legend.NumVLab, Ctr, _probPlot.Legend.VLab)
+                        InitializeLines(_probPlot.NumLines - 1)
+                        InitializeLineDraws(_probPlot.NumLines - 1)
                     End If
                 Case BtnAddComment.Name 'Add Cmt
                     ' Comments(1..NumComments). The new one copies the previous comment's format,
                     ' then clears its placement for the current LayType only. Other layout types
                     ' keep the copied values.
-                    PlotParms.Labs.NumComments = PlotParms.Labs.NumComments + 1
-                    ReDim Preserve PlotParms.Labs.Comments(PlotParms.Labs.NumComments)
-                    PlotParms.Labs.Comments(PlotParms.Labs.NumComments) = CType(PlotParms.Labs.Comments(PlotParms.Labs.NumComments - 1).Clone, TextLineStructure)
-                    With PlotParms.Labs.Comments(PlotParms.Labs.NumComments)
+                    _probPlot.Labs.NumComments = _probPlot.Labs.NumComments + 1
+                    ReDim Preserve _probPlot.Labs.Comments(_probPlot.Labs.NumComments)
+                    _probPlot.Labs.Comments(_probPlot.Labs.NumComments) = CType(_probPlot.Labs.Comments(_probPlot.Labs.NumComments - 1).Clone, TextLineStructure)
+                    With _probPlot.Labs.Comments(_probPlot.Labs.NumComments)
                         .Active = 1
                         .ShiftV(.LayType) = 0
                         .ShiftH(.LayType) = 0
@@ -396,14 +396,14 @@ Partial Public NotInheritable Class ProbPlotFrm
                         .LocationH(.LayType) = ""
                         ' Placeholder text is the comment number. With two existing comments, the
                         ' new one reads "3".
-                        .Text = "" & PlotParms.Labs.NumComments.ToString
+                        .Text = "" & _probPlot.Labs.NumComments.ToString
                     End With
-                    InitializeTextComment(PlotParms.Labs.NumComments - 1)
+                    InitializeTextComment(_probPlot.Labs.NumComments - 1)
                 Case BtnDeleteComment.Name 'Delete Cmt
                     Dim Ctr As Integer = LstComments.SelectedIndex + 1
                     ' At least one comment always remains.
-                    If PlotParms.Labs.NumComments > 1 And Ctr >= 0 Then 'Do we have more than one
-                        CopyOver(PlotParms.Labs.NumComments, Ctr, PlotParms.Labs.Comments)
+                    If _probPlot.Labs.NumComments > 1 And Ctr >= 0 Then 'Do we have more than one
+                        CopyOver(_probPlot.Labs.NumComments, Ctr, _probPlot.Labs.Comments)
                         InitializeTextComment(Ctr - 1)
                     End If
                 Case BtnAddSymbol.Name 'Add Symbol
@@ -411,28 +411,28 @@ Partial Public NotInheritable Class ProbPlotFrm
                     Dim Ctr As Integer = LstSymbols.SelectedIndex + 1
                     ' Group and Value are sized by NumGroups and Ref by NumRefs. Both grow by one,
                     ' so the counts stay in step.
-                    PlotParms.ExtraSymbols.NumGroups = PlotParms.ExtraSymbols.NumGroups + 1
-                    PlotParms.ExtraSymbols.NumRefs = PlotParms.ExtraSymbols.NumRefs + 1
-                    ReDim Preserve PlotParms.ExtraSymbols.Group(PlotParms.ExtraSymbols.NumGroups)
-                    ReDim Preserve PlotParms.ExtraSymbols.Value(PlotParms.ExtraSymbols.NumGroups)
-                    ReDim Preserve PlotParms.ExtraSymbols.Ref(PlotParms.ExtraSymbols.NumRefs)
-                    PlotParms.ExtraSymbols.Group(PlotParms.ExtraSymbols.NumGroups) = CType(PlotParms.ExtraSymbols.Group(PlotParms.ExtraSymbols.NumGroups - 1).Clone, SymbolStructure) 'Use previous one as starting points
+                    _probPlot.ExtraSymbols.NumGroups = _probPlot.ExtraSymbols.NumGroups + 1
+                    _probPlot.ExtraSymbols.NumRefs = _probPlot.ExtraSymbols.NumRefs + 1
+                    ReDim Preserve _probPlot.ExtraSymbols.Group(_probPlot.ExtraSymbols.NumGroups)
+                    ReDim Preserve _probPlot.ExtraSymbols.Value(_probPlot.ExtraSymbols.NumGroups)
+                    ReDim Preserve _probPlot.ExtraSymbols.Ref(_probPlot.ExtraSymbols.NumRefs)
+                    _probPlot.ExtraSymbols.Group(_probPlot.ExtraSymbols.NumGroups) = CType(_probPlot.ExtraSymbols.Group(_probPlot.ExtraSymbols.NumGroups - 1).Clone, SymbolStructure) 'Use previous one as starting points
                     ' Unlike the new group, the new Ref is not copied from the previous one. Only
                     ' these fields are set.
-                    With PlotParms.ExtraSymbols.Ref(PlotParms.ExtraSymbols.NumRefs)
+                    With _probPlot.ExtraSymbols.Ref(_probPlot.ExtraSymbols.NumRefs)
                         .Active = 1
                         .LocationX = ""
                         .LocationY = ""
                     End With
                     ' SLab is kept one slot per symbol ref, with slot 0 as the title.
-                    PlotParms.Legend.NumSLab = PlotParms.ExtraSymbols.NumRefs
-                    ReDim Preserve PlotParms.Legend.SLab(PlotParms.ExtraSymbols.NumRefs)
-                    NewTxtLines(4, PlotParms.ExtraSymbols.NumRefs, PlotParms.Legend.SLab(PlotParms.ExtraSymbols.NumRefs))
+                    _probPlot.Legend.NumSLab = _probPlot.ExtraSymbols.NumRefs
+                    ReDim Preserve _probPlot.Legend.SLab(_probPlot.ExtraSymbols.NumRefs)
+                    NewTxtLines(4, _probPlot.ExtraSymbols.NumRefs, _probPlot.Legend.SLab(_probPlot.ExtraSymbols.NumRefs))
                     InitializeSymbolRef(Ctr) 'Initialize the new one.
-                    InitializeSymbolOption(PlotParms.ExtraSymbols.NumRefs)
+                    InitializeSymbolOption(_probPlot.ExtraSymbols.NumRefs)
                 Case BtnDeleteSymbol.Name 'Delete Symbol
                     Dim Ctr As Integer = LstSymbols.SelectedIndex + 1
-                    Dim NumGroups As Integer = PlotParms.ExtraSymbols.NumGroups
+                    Dim NumGroups As Integer = _probPlot.ExtraSymbols.NumGroups
                     Dim Element As Integer = Ctr
                     ' Clamped so the entry shown after the delete stays within the shrunken list.
                     ' For example, with 5 groups, deleting row 5 shows 4.
@@ -440,12 +440,12 @@ Partial Public NotInheritable Class ProbPlotFrm
                     If NumGroups > 1 And Ctr >= 0 Then
                         ' Set before the CopyOver calls so SLab is trimmed with the same count as
                         ' Ref.
-                        PlotParms.Legend.NumSLab = PlotParms.ExtraSymbols.NumRefs
-                        CopyOver(PlotParms.ExtraSymbols.NumGroups, Ctr, PlotParms.ExtraSymbols.Group)
-                        CopyOver(PlotParms.ExtraSymbols.NumRefs, Ctr, PlotParms.ExtraSymbols.Ref)
+                        _probPlot.Legend.NumSLab = _probPlot.ExtraSymbols.NumRefs
+                        CopyOver(_probPlot.ExtraSymbols.NumGroups, Ctr, _probPlot.ExtraSymbols.Group)
+                        CopyOver(_probPlot.ExtraSymbols.NumRefs, Ctr, _probPlot.ExtraSymbols.Ref)
                         ' Value uses the group count read before any of these deletes began.
-                        CopyOver(NumGroups, Ctr, PlotParms.ExtraSymbols.Value)
-                        CopyOver(PlotParms.Legend.NumSLab, Ctr, PlotParms.Legend.SLab)
+                        CopyOver(NumGroups, Ctr, _probPlot.ExtraSymbols.Value)
+                        CopyOver(_probPlot.Legend.NumSLab, Ctr, _probPlot.Legend.SLab)
                         InitializeSymbolRef(Element) 'Re-display what the symbol should be
                         InitializeSymbolOption(Element)
                     End If
@@ -457,7 +457,7 @@ Partial Public NotInheritable Class ProbPlotFrm
                         Case 0, 1
                             RedrawChart = False
                         Case Else
-                            SwapData(PlotParms.Legend.GroupOrder(Ctr), PlotParms.Legend.GroupOrder(Ctr - 1))
+                            SwapData(_probPlot.Legend.GroupOrder(Ctr), _probPlot.Legend.GroupOrder(Ctr - 1))
                             ' The item moves from one-based row Ctr to Ctr - 1, which is
                             ' zero-based position Ctr - 2. For example, selecting the third row
                             ' (SelectedIndex 2) swaps GroupOrder(3) and GroupOrder(2) and passes
@@ -467,13 +467,13 @@ Partial Public NotInheritable Class ProbPlotFrm
                 Case BtnGroupDown.Name
                     ' NumSyms is taken as the number of rows in LstGroups. When the last row is
                     ' selected, nothing moves.
-                    Dim NumItems As Integer = PlotParms.NumSyms
+                    Dim NumItems As Integer = _probPlot.NumSyms
                     Dim Element As Integer = LstGroups.SelectedIndex + 1
                     Select Case Element
                         Case NumItems
                             RedrawChart = False
                         Case Else
-                            SwapData(PlotParms.Legend.GroupOrder(Element), PlotParms.Legend.GroupOrder(Element + 1))
+                            SwapData(_probPlot.Legend.GroupOrder(Element), _probPlot.Legend.GroupOrder(Element + 1))
                             ' The item moves to one-based row Element + 1, which is zero-based
                             ' position Element. For example, SelectedIndex 1 swaps GroupOrder(2)
                             ' and GroupOrder(3) and passes 2.
@@ -483,35 +483,35 @@ Partial Public NotInheritable Class ProbPlotFrm
                     ' The first argument is 0 for the up buttons, 1 for down, 2 for top and 3 for
                     ' bottom. The border order lists always have 3 entries. RedrawChart goes along
                     ' with the move.
-                    MoveListItem(0, 3, PlotParms.BorderOrderHort, LstBorderHort, RedrawChart)
+                    MoveListItem(0, 3, _probPlot.BorderOrderHort, LstBorderHort, RedrawChart)
                 Case BtnBorderHortDown.Name
-                    MoveListItem(1, 3, PlotParms.BorderOrderHort, LstBorderHort, RedrawChart)
+                    MoveListItem(1, 3, _probPlot.BorderOrderHort, LstBorderHort, RedrawChart)
                 Case BtnBorderVertUp.Name
-                    MoveListItem(0, 3, PlotParms.BorderOrderVert, LstBorderVert, RedrawChart)
+                    MoveListItem(0, 3, _probPlot.BorderOrderVert, LstBorderVert, RedrawChart)
                 Case BtnBorderVertDown.Name
-                    MoveListItem(1, 3, PlotParms.BorderOrderVert, LstBorderVert, RedrawChart)
+                    MoveListItem(1, 3, _probPlot.BorderOrderVert, LstBorderVert, RedrawChart)
                 Case BtnEntryUp.Name
-                    MoveListItem(0, PlotParms.Legend.NumEntryOrder, PlotParms.Legend.EntryOrder, LstEntryOrder, RedrawChart)
+                    MoveListItem(0, _probPlot.Legend.NumEntryOrder, _probPlot.Legend.EntryOrder, LstEntryOrder, RedrawChart)
                 Case BtnEntryDown.Name
-                    MoveListItem(1, PlotParms.Legend.NumEntryOrder, PlotParms.Legend.EntryOrder, LstEntryOrder, RedrawChart)
+                    MoveListItem(1, _probPlot.Legend.NumEntryOrder, _probPlot.Legend.EntryOrder, LstEntryOrder, RedrawChart)
                 Case BtnOrderUp.Name
-                    MoveListItem(0, PlotParms.NumOrder, PlotParms.Order, LstOrder, RedrawChart)
+                    MoveListItem(0, _probPlot.NumOrder, _probPlot.Order, LstOrder, RedrawChart)
                 Case BtnOrderDown.Name
-                    MoveListItem(1, PlotParms.NumOrder, PlotParms.Order, LstOrder, RedrawChart)
+                    MoveListItem(1, _probPlot.NumOrder, _probPlot.Order, LstOrder, RedrawChart)
                 Case BtnOrderTop.Name
-                    MoveListItem(2, PlotParms.NumOrder, PlotParms.Order, LstOrder, RedrawChart)
+                    MoveListItem(2, _probPlot.NumOrder, _probPlot.Order, LstOrder, RedrawChart)
                 Case BtnOrderBottom.Name
-                    MoveListItem(3, PlotParms.NumOrder, PlotParms.Order, LstOrder, RedrawChart)
+                    MoveListItem(3, _probPlot.NumOrder, _probPlot.Order, LstOrder, RedrawChart)
                 Case BtnOK.Name
                     ' The plot is still redrawn on OK, since RedrawChart stays True.
                     ExitCode = 1
                 Case Else
                     ' An unlisted button clears the code. The plot is still redrawn.
-                    LastButtonCode = 0
+                    _operationCode = 0
             End Select
-            ' The add, delete, move and OK cases leave LastButtonCode at its previous value.
+            ' The add, delete, move and OK cases leave _operationCode at its previous value.
             If RedrawChart Then
-                UpdatePlot()
+                StartBackgroundRedraw()
             End If
         End If
     End Sub
