@@ -12,7 +12,7 @@ Partial Public NotInheritable Class KMPlotFrm
         ' When RunCheckBoxClick is False the handler does nothing: no setting changes, no
         ' dependent control changes and no redraw. Code that sets many Checked values at once can
         ' clear it first and redraw once afterwards.
-        If RunCheckBoxClick Then
+        If _isLoaded Then
             ' Each case that acts on a selected row or group has its own index local. These are
             ' set only in their own case, and as Integers they start at 0.
             Dim yRefLabelRow, yRefFontRow, yRefLayoutRow, xRefLabelRow, xRefFontRow, xRefLayoutRow As Integer
@@ -33,75 +33,75 @@ Partial Public NotInheritable Class KMPlotFrm
                 Case ckPlotLine1.Name
                     ' Each call passes the check box first and the setting it controls last. Any
                     ' controls in between are the ones tied to that box.
-                    LinkCheckBox(ckPlotLine1, btPlotLine1, KM.PlotLines(1).PlotLine.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckPlotLine1, btPlotLine1, Plot.PlotLines(1).PlotLine.Active)
 
                 Case ckPlotLine1Style.Name
-                    LinkCheckBox(ckPlotLine1Style, sbPlotLine1Style, KM.PlotLines(1).PlotLine.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckPlotLine1Style, sbPlotLine1Style, Plot.PlotLines(1).PlotLine.Active)
 
                 Case ckPlotShade1.Name
-                    LinkCheckBox(ckPlotShade1, btPlotShade1, cbPlotShade1, KM.PlotLines(1).PlotLineShade.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckPlotShade1, btPlotShade1, cbPlotShade1, Plot.PlotLines(1).PlotLineShade.Active)
 
                 Case ckPlotShade1Props.Name
-                    LinkCheckBox(ckPlotShade1Props, pnPlotShade1, KM.PlotLines(1).PlotLineShade.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckPlotShade1Props, pnPlotShade1, Plot.PlotLines(1).PlotLineShade.Active)
 
                 Case ckCLLine1.Name
-                    LinkCheckBox(ckCLLine1, btCLLine1, KM.PlotLines(1).CLLine.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckCLLine1, btCLLine1, Plot.PlotLines(1).CLLine.Active)
                     ' Only this case and the PlotLine2 and CLLine2 cases also call HideControls.
                     ' The other plot-line boxes leave control visibility unchanged.
                     HideControls()
 
                 Case ckCLLine1Style.Name
-                    LinkCheckBox(ckCLLine1Style, sbCLLine1Style, KM.PlotLines(1).CLLine.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckCLLine1Style, sbCLLine1Style, Plot.PlotLines(1).CLLine.Active)
 
                 Case ckCLShade1.Name
-                    LinkCheckBox(ckCLShade1, btCLShade1, KM.PlotLines(1).CLShade.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckCLShade1, btCLShade1, Plot.PlotLines(1).CLShade.Active)
 
                 Case ckCLShade1Props.Name
-                    LinkCheckBox(ckCLShade1Props, pnCLShade1, KM.PlotLines(1).CLShade.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckCLShade1Props, pnCLShade1, Plot.PlotLines(1).CLShade.Active)
 
                 Case ckPlotLine2.Name
-                    LinkCheckBox(ckPlotLine2, btPlotLine2, KM.PlotLines(2).PlotLine.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckPlotLine2, btPlotLine2, Plot.PlotLines(2).PlotLine.Active)
                     HideControls()
 
                 Case ckPlotShade2.Name
-                    LinkCheckBox(ckPlotShade2, btPlotShade2, cbPlotShade2, KM.PlotLines(2).PlotLineShade.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckPlotShade2, btPlotShade2, cbPlotShade2, Plot.PlotLines(2).PlotLineShade.Active)
 
                 Case ckCLLine2.Name
-                    LinkCheckBox(ckCLLine2, btCLLine2, KM.PlotLines(2).CLLine.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckCLLine2, btCLLine2, Plot.PlotLines(2).CLLine.Active)
                     HideControls()
 
                 Case ckCLShade2.Name
-                    LinkCheckBox(ckCLShade2, btCLShade2, KM.PlotLines(2).CLShade.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckCLShade2, btCLShade2, Plot.PlotLines(2).CLShade.Active)
 
                 Case ckCensorTick.Name
-                    LinkCheckBox(ckCensorTick, btCensorTick, KM.CensorTick.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckCensorTick, btCensorTick, Plot.CensorTick.Active)
 
                 Case ckCensorSymbols.Name
-                    LinkCheckBox(ckCensorSymbols, pnCensorSymbols, KM.CensorSymbols.ShowSymbols)
+                    PlotRenderer3.ToggleControlAndFlag(ckCensorSymbols, pnCensorSymbols, Plot.CensorSymbols.ShowSymbols)
 
                 Case ckDataSymbols.Name
-                    LinkCheckBox(ckDataSymbols, pnDataSymbols, KM.DataSymbols.ShowSymbols)
+                    PlotRenderer3.ToggleControlAndFlag(ckDataSymbols, pnDataSymbols, Plot.DataSymbols.ShowSymbols)
 
                 Case ckDataSymbolsStyle.Name
-                    LinkCheckBox(ckDataSymbolsStyle, sbDataSymbols, KM.DataSymbols.ShowSymbols)
+                    PlotRenderer3.ToggleControlAndFlag(ckDataSymbolsStyle, sbDataSymbols, Plot.DataSymbols.ShowSymbols)
 
                 Case ckRefLine.Name
-                    LinkCheckBox(ckRefLine, sbRefLine, KM.RefLineSingle.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckRefLine, sbRefLine, Plot.RefLineSingle.Active)
 
                 Case ckRefLineStyle.Name
-                    LinkCheckBox(ckRefLineStyle, sbRefLineStyle, KM.RefLineSingle.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckRefLineStyle, sbRefLineStyle, Plot.RefLineSingle.Active)
 
                 Case ckYRefValsLine.Name
-                    LinkCheckBox(ckYRefValsLine, pnYRefValsLine, btYRefValsLine, KM.YRefValsLine.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckYRefValsLine, pnYRefValsLine, btYRefValsLine, Plot.YRefValsLine.Active)
 
                 Case ckXRefValsLine.Name
-                    LinkCheckBox(ckXRefValsLine, pnXRefValsLine, btXRefValsLine, KM.XRefValsLine.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckXRefValsLine, pnXRefValsLine, btXRefValsLine, Plot.XRefValsLine.Active)
 
                 Case ckYRefValsLabs.Name
-                    LinkCheckBox(ckYRefValsLabs, pnYRefValsLabs, KM.YRefValsLabs.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckYRefValsLabs, pnYRefValsLabs, Plot.YRefValsLabs.Active)
 
                 Case ckXRefValsLabs.Name
-                    LinkCheckBox(ckXRefValsLabs, pnXRefValsLabs, KM.XRefValsLabs.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckXRefValsLabs, pnXRefValsLabs, Plot.XRefValsLabs.Active)
 
                 Case ckYRefCustomLabel.Name
                     ' Convert the zero-based list position to the row index used by RefVals. For
@@ -109,381 +109,382 @@ Partial Public NotInheritable Class KMPlotFrm
                     ' is -1, so the index becomes 0. The same rule applies to the other custom Y
                     ' and X reference cases.
                     yRefLabelRow = lstYRefVals.SelectedIndex + 1
-                    LinkCheckBox(ckYRefCustomLabel, txYRefCustomLabel, KM.YRefValsLabs.RefVals(yRefLabelRow).CustomLabel)
+                    PlotRenderer3.ToggleControlAndFlag(ckYRefCustomLabel, txYRefCustomLabel, Plot.YRefValsLabs.RefVals(yRefLabelRow).CustomLabel)
 
                 Case ckYRefCustomFont.Name
                     yRefFontRow = lstYRefVals.SelectedIndex + 1
-                    LinkCheckBox(ckYRefCustomFont, btYRefCustomFont, KM.YRefValsLabs.RefVals(yRefFontRow).CustomFont)
+                    PlotRenderer3.ToggleControlAndFlag(ckYRefCustomFont, btYRefCustomFont, Plot.YRefValsLabs.RefVals(yRefFontRow).CustomFont)
 
                 Case ckYRefCustomLayout.Name
                     yRefLayoutRow = lstYRefVals.SelectedIndex + 1
-                    LinkCheckBox(ckYRefCustomLayout, btYRefCustomLayout, KM.YRefValsLabs.RefVals(yRefLayoutRow).CustomLayout)
+                    PlotRenderer3.ToggleControlAndFlag(ckYRefCustomLayout, btYRefCustomLayout, Plot.YRefValsLabs.RefVals(yRefLayoutRow).CustomLayout)
 
                 Case ckXRefCustomLabel.Name
                     xRefLabelRow = lstXRefVals.SelectedIndex + 1
-                    LinkCheckBox(ckXRefCustomLabel, txXRefCustomLabel, KM.XRefValsLabs.RefVals(xRefLabelRow).CustomLabel)
+                    PlotRenderer3.ToggleControlAndFlag(ckXRefCustomLabel, txXRefCustomLabel, Plot.XRefValsLabs.RefVals(xRefLabelRow).CustomLabel)
 
                 Case ckXRefCustomFont.Name
                     xRefFontRow = lstXRefVals.SelectedIndex + 1
-                    LinkCheckBox(ckXRefCustomFont, btXRefCustomFont, KM.XRefValsLabs.RefVals(xRefFontRow).CustomFont)
+                    PlotRenderer3.ToggleControlAndFlag(ckXRefCustomFont, btXRefCustomFont, Plot.XRefValsLabs.RefVals(xRefFontRow).CustomFont)
 
                 Case ckXRefCustomLayout.Name
                     xRefLayoutRow = lstXRefVals.SelectedIndex + 1
-                    LinkCheckBox(ckXRefCustomLayout, btXRefCustomLayout, KM.XRefValsLabs.RefVals(xRefLayoutRow).CustomLayout)
+                    PlotRenderer3.ToggleControlAndFlag(ckXRefCustomLayout, btXRefCustomLayout, Plot.XRefValsLabs.RefVals(xRefLayoutRow).CustomLayout)
 
                 Case ckBackgroundFrame.Name
-                    LinkCheckBox(ckBackgroundFrame, sbBackgroundFrame, KM.PD.ShowBackgroundFrame)
+                    PlotRenderer3.ToggleControlAndFlag(ckBackgroundFrame, sbBackgroundFrame, Plot.PD.ShowBackgroundFrame)
 
                 Case ckBackgroundFill.Name
-                    LinkCheckBox(ckBackgroundFill, pnBackgroundFill, KM.PD.ShowBackgroundFill)
+                    PlotRenderer3.ToggleControlAndFlag(ckBackgroundFill, pnBackgroundFill, Plot.PD.ShowBackgroundFill)
 
                 Case ckInteriorFill.Name
-                    LinkCheckBox(ckInteriorFill, pnInteriorFill, KM.PD.ShowInteriorFill)
+                    PlotRenderer3.ToggleControlAndFlag(ckInteriorFill, pnInteriorFill, Plot.PD.ShowInteriorFill)
 
                 Case ckAxisLabel0.Name
-                    LinkCheckBox(ckAxisLabel0, pnAxisLabel0, KM.Axis(0).Label.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckAxisLabel0, pnAxisLabel0, Plot.Axis(0).Label.Active)
 
                 Case ckAxisLabel1.Name
-                    LinkCheckBox(ckAxisLabel1, pnAxisLabel1, KM.Axis(1).Label.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckAxisLabel1, pnAxisLabel1, Plot.Axis(1).Label.Active)
 
                 Case ckAxisLabel2.Name
-                    LinkCheckBox(ckAxisLabel2, pnAxisLabel2, KM.Axis(2).Label.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckAxisLabel2, pnAxisLabel2, Plot.Axis(2).Label.Active)
 
                 Case ckAxisLabel3.Name
-                    LinkCheckBox(ckAxisLabel3, pnAxisLabel3, KM.Axis(3).Label.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckAxisLabel3, pnAxisLabel3, Plot.Axis(3).Label.Active)
 
                 Case ckAxisLine0.Name
-                    LinkCheckBox(ckAxisLine0, pnAxisLine0, KM.Axis(0).Line.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckAxisLine0, pnAxisLine0, Plot.Axis(0).Line.Active)
 
                 Case ckAxisLine1.Name
-                    LinkCheckBox(ckAxisLine1, pnAxisLine1, KM.Axis(1).Line.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckAxisLine1, pnAxisLine1, Plot.Axis(1).Line.Active)
 
                 Case ckAxisLine2.Name
-                    LinkCheckBox(ckAxisLine2, pnAxisLine2, KM.Axis(2).Line.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckAxisLine2, pnAxisLine2, Plot.Axis(2).Line.Active)
 
                 Case ckAxisLine3.Name
-                    LinkCheckBox(ckAxisLine3, pnAxisLine3, KM.Axis(3).Line.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckAxisLine3, pnAxisLine3, Plot.Axis(3).Line.Active)
 
                 Case ckAxisRef0.Name
-                    LinkCheckBox(ckAxisRef0, pnAxisRef0, KM.Axis(0).Ref.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckAxisRef0, pnAxisRef0, Plot.Axis(0).Ref.Active)
                     ' This runs after LinkCheckBox, so the reference label copies the reference
                     ' line's Active value as that call leaves it. Turning the reference line off
                     ' also turns its label off. The same order holds for all four axes.
-                    KM.Axis(0).Ref.Label.Active = KM.Axis(0).Ref.Active
+                    Plot.Axis(0).Ref.Label.Active = Plot.Axis(0).Ref.Active
                     ' Reference, tick and grid changes on any axis are followed by
                     ' UpdateAxisControls. The axis label and axis line cases do not call it.
                     UpdateAxisControls()
 
                 Case ckAxisRef1.Name
-                    LinkCheckBox(ckAxisRef1, pnAxisRef1, KM.Axis(1).Ref.Active)
-                    KM.Axis(1).Ref.Label.Active = KM.Axis(1).Ref.Active
+                    PlotRenderer3.ToggleControlAndFlag(ckAxisRef1, pnAxisRef1, Plot.Axis(1).Ref.Active)
+                    Plot.Axis(1).Ref.Label.Active = Plot.Axis(1).Ref.Active
                     UpdateAxisControls()
 
                 Case ckAxisRef2.Name
-                    LinkCheckBox(ckAxisRef2, pnAxisRef2, KM.Axis(2).Ref.Active)
-                    KM.Axis(2).Ref.Label.Active = KM.Axis(2).Ref.Active
+                    PlotRenderer3.ToggleControlAndFlag(ckAxisRef2, pnAxisRef2, Plot.Axis(2).Ref.Active)
+                    Plot.Axis(2).Ref.Label.Active = Plot.Axis(2).Ref.Active
                     UpdateAxisControls()
 
                 Case ckAxisRef3.Name
-                    LinkCheckBox(ckAxisRef3, pnAxisRef3, KM.Axis(3).Ref.Active)
-                    KM.Axis(3).Ref.Label.Active = KM.Axis(3).Ref.Active
+                    PlotRenderer3.ToggleControlAndFlag(ckAxisRef3, pnAxisRef3, Plot.Axis(3).Ref.Active)
+                    Plot.Axis(3).Ref.Label.Active = Plot.Axis(3).Ref.Active
                     UpdateAxisControls()
 
                 Case ckAxisTickMajor0.Name
-                    LinkCheckBox(ckAxisTickMajor0, btAxisTickMajor0, KM.Axis(0).TickMajor.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckAxisTickMajor0, btAxisTickMajor0, Plot.Axis(0).TickMajor.Active)
                     UpdateAxisControls()
 
                 Case ckAxisTickMajor1.Name
-                    LinkCheckBox(ckAxisTickMajor1, btAxisTickMajor1, KM.Axis(1).TickMajor.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckAxisTickMajor1, btAxisTickMajor1, Plot.Axis(1).TickMajor.Active)
                     UpdateAxisControls()
 
                 Case ckAxisTickMajor2.Name
-                    LinkCheckBox(ckAxisTickMajor2, btAxisTickMajor2, KM.Axis(2).TickMajor.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckAxisTickMajor2, btAxisTickMajor2, Plot.Axis(2).TickMajor.Active)
                     UpdateAxisControls()
 
                 Case ckAxisTickMajor3.Name
-                    LinkCheckBox(ckAxisTickMajor3, btAxisTickMajor3, KM.Axis(3).TickMajor.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckAxisTickMajor3, btAxisTickMajor3, Plot.Axis(3).TickMajor.Active)
                     UpdateAxisControls()
 
                 Case ckAxisTickMinor0.Name
-                    LinkCheckBox(ckAxisTickMinor0, btAxisTickMinor0, KM.Axis(0).TickMinor.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckAxisTickMinor0, btAxisTickMinor0, Plot.Axis(0).TickMinor.Active)
                     UpdateAxisControls()
 
                 Case ckAxisTickMinor1.Name
-                    LinkCheckBox(ckAxisTickMinor1, btAxisTickMinor1, KM.Axis(1).TickMinor.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckAxisTickMinor1, btAxisTickMinor1, Plot.Axis(1).TickMinor.Active)
                     UpdateAxisControls()
 
                 Case ckAxisTickMinor2.Name
-                    LinkCheckBox(ckAxisTickMinor2, btAxisTickMinor2, KM.Axis(2).TickMinor.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckAxisTickMinor2, btAxisTickMinor2, Plot.Axis(2).TickMinor.Active)
                     UpdateAxisControls()
 
                 Case ckAxisTickMinor3.Name
-                    LinkCheckBox(ckAxisTickMinor3, btAxisTickMinor3, KM.Axis(3).TickMinor.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckAxisTickMinor3, btAxisTickMinor3, Plot.Axis(3).TickMinor.Active)
                     UpdateAxisControls()
 
                 ' Only axes 3 and 0 have grid check boxes here. Axes 1 and 2 are not handled.
                 Case ckAxisGridMajor3.Name
-                    LinkCheckBox(ckAxisGridMajor3, sbAxisGridMajor3, KM.Axis(3).GridMajor.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckAxisGridMajor3, sbAxisGridMajor3, Plot.Axis(3).GridMajor.Active)
                     UpdateAxisControls()
 
                 Case ckAxisGridMinor3.Name
-                    LinkCheckBox(ckAxisGridMinor3, sbAxisGridMinor3, KM.Axis(3).GridMinor.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckAxisGridMinor3, sbAxisGridMinor3, Plot.Axis(3).GridMinor.Active)
                     UpdateAxisControls()
 
                 Case ckAxisGridMajor0.Name
-                    LinkCheckBox(ckAxisGridMajor0, sbAxisGridMajor0, KM.Axis(0).GridMajor.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckAxisGridMajor0, sbAxisGridMajor0, Plot.Axis(0).GridMajor.Active)
                     UpdateAxisControls()
 
                 Case ckAxisGridMinor0.Name
-                    LinkCheckBox(ckAxisGridMinor0, sbAxisGridMinor0, KM.Axis(0).GridMinor.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckAxisGridMinor0, sbAxisGridMinor0, Plot.Axis(0).GridMinor.Active)
                     UpdateAxisControls()
 
                 Case ckGridLine1B.Name
-                    LinkCheckBox(ckGridLine1B, pnGridLine1B, KM.GridLine1(1).Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckGridLine1B, pnGridLine1B, Plot.GridLine1(1).Active)
                     ' All four grid lines are passed again, not only the one that changed,
                     ' together with the current extra-line count, values and end flag. The same
                     ' call is repeated in each grid-line case.
-                    SetExtraLines(KM.NumExtraLines, KM.ExtraLines, KM.ExtraLineAddEnds, KM.GridLine1(0), KM.GridLine2(0), KM.GridLine1(1), KM.GridLine2(1))
+                    SetExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), Plot.GridLine2(0), Plot.GridLine1(1), Plot.GridLine2(1))
 
                 Case ckGridLine2B.Name
-                    LinkCheckBox(ckGridLine2B, pnGridLine2B, KM.GridLine2(1).Active)
-                    SetExtraLines(KM.NumExtraLines, KM.ExtraLines, KM.ExtraLineAddEnds, KM.GridLine1(0), KM.GridLine2(0), KM.GridLine1(1), KM.GridLine2(1))
+                    PlotRenderer3.ToggleControlAndFlag(ckGridLine2B, pnGridLine2B, Plot.GridLine2(1).Active)
+                    SetExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), Plot.GridLine2(0), Plot.GridLine1(1), Plot.GridLine2(1))
 
                 Case ckGridLine1A.Name
-                    LinkCheckBox(ckGridLine1A, pnGridLine1A, KM.GridLine1(0).Active)
-                    SetExtraLines(KM.NumExtraLines, KM.ExtraLines, KM.ExtraLineAddEnds, KM.GridLine1(0), KM.GridLine2(0), KM.GridLine1(1), KM.GridLine2(1))
+                    PlotRenderer3.ToggleControlAndFlag(ckGridLine1A, pnGridLine1A, Plot.GridLine1(0).Active)
+                    SetExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), Plot.GridLine2(0), Plot.GridLine1(1), Plot.GridLine2(1))
 
                 Case ckGridLine2A.Name
-                    LinkCheckBox(ckGridLine2A, pnGridLine2A, KM.GridLine2(0).Active)
-                    SetExtraLines(KM.NumExtraLines, KM.ExtraLines, KM.ExtraLineAddEnds, KM.GridLine1(0), KM.GridLine2(0), KM.GridLine1(1), KM.GridLine2(1))
+                    PlotRenderer3.ToggleControlAndFlag(ckGridLine2A, pnGridLine2A, Plot.GridLine2(0).Active)
+                    SetExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), Plot.GridLine2(0), Plot.GridLine1(1), Plot.GridLine2(1))
 
                 Case ckAtRiskTable.Name
                     ' No dependent control is passed, so only the setting changes. ckLegend and
                     ' ckLegendGroupNewColumn work the same way.
-                    LinkCheckBox(ckAtRiskTable, KM.AtRiskTable.Table.Active)
+                    PlotRenderer3.SetFlagFromCheckBox(ckAtRiskTable, Plot.AtRiskTable.Table.Active)
 
                 Case ckAtRiskLabel.Name
-                    LinkCheckBox(ckAtRiskLabel, pnAtRiskLabel, KM.AtRiskTable.Table.Label.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckAtRiskLabel, pnAtRiskLabel, Plot.AtRiskTable.Table.Label.Active)
 
                 Case ckAtRiskLabel2.Name
-                    LinkCheckBox(ckAtRiskLabel2, pnAtRiskLabel2, KM.AtRiskTable.Table.Label2.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckAtRiskLabel2, pnAtRiskLabel2, Plot.AtRiskTable.Table.Label2.Active)
 
                 Case ckAtRiskFrame.Name
-                    LinkCheckBox(ckAtRiskFrame, sbAtRiskFrame, KM.AtRiskTable.Table.ShowFrame)
+                    PlotRenderer3.ToggleControlAndFlag(ckAtRiskFrame, sbAtRiskFrame, Plot.AtRiskTable.Table.ShowFrame)
 
                 Case ckAtRiskFill.Name
-                    LinkCheckBox(ckAtRiskFill, pnAtRiskFill, KM.AtRiskTable.Table.ShowFill)
+                    PlotRenderer3.ToggleControlAndFlag(ckAtRiskFill, pnAtRiskFill, Plot.AtRiskTable.Table.ShowFill)
 
                 Case ckAtRiskGroupHeading.Name
-                    LinkCheckBox(ckAtRiskGroupHeading, KM.AtRiskTable.ShowGroupHeading)
+                    PlotRenderer3.SetFlagFromCheckBox(ckAtRiskGroupHeading, Plot.AtRiskTable.ShowGroupHeading)
                     ' Changing whether the group heading is shown also calls UpdateAtRiskControls.
                     ' The other at-risk cases do not.
                     UpdateAtRiskControls()
 
                 Case ckAtRiskPrefix.Name
-                    LinkCheckBox(ckAtRiskPrefix, cbAtRiskPrefix, KM.AtRiskTable.ShowPrefix)
+                    PlotRenderer3.ToggleControlAndFlag(ckAtRiskPrefix, cbAtRiskPrefix, Plot.AtRiskTable.ShowPrefix)
 
                 Case ckAtRiskGroupFont.Name
                     ' The combo position is mapped through GroupOrder, so the setting goes to the
                     ' group shown at that position, not to the group with that number. For
                     ' example, if GroupOrder(1) = 3, the first entry edits GLab(3). SelectedIndex
                     ' -1 maps through GroupOrder(0).
-                    atRiskFontGroup = KM.AtRiskTable.Table.GroupOrder(cbAtRiskGroup.SelectedIndex + 1)
-                    LinkCheckBox(ckAtRiskGroupFont, btAtRiskGroupFont, KM.AtRiskTable.Table.GLab(atRiskFontGroup).CustomFont)
+                    atRiskFontGroup = Plot.AtRiskTable.Table.GroupOrder(cbAtRiskGroup.SelectedIndex + 1)
+                    PlotRenderer3.ToggleControlAndFlag(ckAtRiskGroupFont, btAtRiskGroupFont, Plot.AtRiskTable.Table.GLab(atRiskFontGroup).CustomFont)
 
                 Case ckAtRiskGroupLabel.Name
-                    atRiskLabelGroup = KM.AtRiskTable.Table.GroupOrder(cbAtRiskGroup.SelectedIndex + 1)
-                    LinkCheckBox(ckAtRiskGroupLabel, txAtRiskGroupLabel, KM.AtRiskTable.Table.GLab(atRiskLabelGroup).CustomLabel)
+                    atRiskLabelGroup = Plot.AtRiskTable.Table.GroupOrder(cbAtRiskGroup.SelectedIndex + 1)
+                    PlotRenderer3.ToggleControlAndFlag(ckAtRiskGroupLabel, txAtRiskGroupLabel, Plot.AtRiskTable.Table.GLab(atRiskLabelGroup).CustomLabel)
 
                 Case ckAtRiskGroupLayout.Name
-                    atRiskLayoutGroup = KM.AtRiskTable.Table.GroupOrder(cbAtRiskGroup.SelectedIndex + 1)
-                    LinkCheckBox(ckAtRiskGroupLayout, btAtRiskGroupLayout, KM.AtRiskTable.Table.GLab(atRiskLayoutGroup).CustomLayout)
+                    atRiskLayoutGroup = Plot.AtRiskTable.Table.GroupOrder(cbAtRiskGroup.SelectedIndex + 1)
+                    PlotRenderer3.ToggleControlAndFlag(ckAtRiskGroupLayout, btAtRiskGroupLayout, Plot.AtRiskTable.Table.GLab(atRiskLayoutGroup).CustomLayout)
 
                 Case ckAtRiskValuesLayout.Name
-                    atRiskValuesGroup = KM.AtRiskTable.Table.GroupOrder(cbAtRiskGroup.SelectedIndex + 1)
+                    atRiskValuesGroup = Plot.AtRiskTable.Table.GroupOrder(cbAtRiskGroup.SelectedIndex + 1)
                     ' Unlike the cases around it, this one writes to GValues on the at-risk table,
                     ' not to Table.GLab.
-                    LinkCheckBox(ckAtRiskValuesLayout, btAtRiskValuesLayout, KM.AtRiskTable.GValues(atRiskValuesGroup).CustomLayout)
+                    PlotRenderer3.ToggleControlAndFlag(ckAtRiskValuesLayout, btAtRiskValuesLayout, Plot.AtRiskTable.GValues(atRiskValuesGroup).CustomLayout)
 
                 Case ckAtRiskGroupWidth.Name
-                    atRiskWidthGroup = KM.AtRiskTable.Table.GroupOrder(cbAtRiskGroup.SelectedIndex + 1)
-                    LinkCheckBox(ckAtRiskGroupWidth, spAtRiskGroupWidth, KM.AtRiskTable.Table.GLab(atRiskWidthGroup).CustomWidth)
+                    atRiskWidthGroup = Plot.AtRiskTable.Table.GroupOrder(cbAtRiskGroup.SelectedIndex + 1)
+                    PlotRenderer3.ToggleControlAndFlag(ckAtRiskGroupWidth, spAtRiskGroupWidth, Plot.AtRiskTable.Table.GLab(atRiskWidthGroup).CustomWidth)
 
                 Case ckAtRiskGroupLength.Name
-                    atRiskLengthGroup = KM.AtRiskTable.Table.GroupOrder(cbAtRiskGroup.SelectedIndex + 1)
-                    LinkCheckBox(ckAtRiskGroupLength, spAtRiskGroupLength, KM.AtRiskTable.Table.GLab(atRiskLengthGroup).CustomLength)
+                    atRiskLengthGroup = Plot.AtRiskTable.Table.GroupOrder(cbAtRiskGroup.SelectedIndex + 1)
+                    PlotRenderer3.ToggleControlAndFlag(ckAtRiskGroupLength, spAtRiskGroupLength, Plot.AtRiskTable.Table.GLab(atRiskLengthGroup).CustomLength)
 
                 Case ckLegend.Name
-                    LinkCheckBox(ckLegend, KM.Legend.Active)
+                    PlotRenderer3.SetFlagFromCheckBox(ckLegend, Plot.Legend.Active)
 
                 Case ckLegendLabel.Name
-                    LinkCheckBox(ckLegendLabel, pnLegendLabel, KM.Legend.Label.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckLegendLabel, pnLegendLabel, Plot.Legend.Label.Active)
 
                 Case ckLegendLabel2.Name
-                    LinkCheckBox(ckLegendLabel2, pnLegendLabel2, KM.Legend.Label2.Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckLegendLabel2, pnLegendLabel2, Plot.Legend.Label2.Active)
 
                 Case ckLegendFrame.Name
-                    LinkCheckBox(ckLegendFrame, sbLegendFrame, KM.Legend.ShowFrame)
+                    PlotRenderer3.ToggleControlAndFlag(ckLegendFrame, sbLegendFrame, Plot.Legend.ShowFrame)
 
                 Case ckLegendFill.Name
-                    LinkCheckBox(ckLegendFill, pnLegendFill, KM.Legend.ShowFill)
+                    PlotRenderer3.ToggleControlAndFlag(ckLegendFill, pnLegendFill, Plot.Legend.ShowFill)
 
                 Case ckLegendGroupNewColumn.Name
-                    ' Legend groups use KM.Legend.GroupOrder, while the TLab, VLab and SLab cases
+                    ' Legend groups use Plot.Legend.GroupOrder, while the TLab, VLab and SLab cases
                     ' use the form's TLabOrder, VLabOrder and SLabOrder tables. Each combo
                     ' position is translated through its own table before indexing.
-                    groupColumnItem = KM.Legend.GroupOrder(cbLegendGroup.SelectedIndex + 1)
-                    LinkCheckBox(ckLegendGroupNewColumn, KM.Legend.GLab(groupColumnItem).NewColumn)
+                    groupColumnItem = Plot.Legend.GroupOrder(cbLegendGroup.SelectedIndex + 1)
+                    PlotRenderer3.SetFlagFromCheckBox(ckLegendGroupNewColumn, Plot.Legend.GLab(groupColumnItem).NewColumn)
 
                 Case ckLegendTLabNewColumn.Name
-                    ' This maps the same way as the group cases. For example, if TLabOrder(2) = 1,
+                    ' This maps the same way as the group cases. For example, if _groupIndexMap(2) = 1,
                     ' the second entry of cbLegendTLab edits TLab(1).
-                    tLabColumnItem = TLabOrder(cbLegendTLab.SelectedIndex + 1)
-                    LinkCheckBox(ckLegendTLabNewColumn, KM.Legend.TLab(tLabColumnItem).NewColumn)
+                    tLabColumnItem = _groupIndexMap(cbLegendTLab.SelectedIndex + 1)
+                    PlotRenderer3.SetFlagFromCheckBox(ckLegendTLabNewColumn, Plot.Legend.TLab(tLabColumnItem).NewColumn)
 
                 Case ckLegendVLabNewColumn.Name
-                    vLabColumnItem = VLabOrder(cbLegendVLab.SelectedIndex + 1)
-                    LinkCheckBox(ckLegendVLabNewColumn, KM.Legend.VLab(vLabColumnItem).NewColumn)
+                    vLabColumnItem = _vLabOrder(cbLegendVLab.SelectedIndex + 1)
+                    PlotRenderer3.SetFlagFromCheckBox(ckLegendVLabNewColumn, Plot.Legend.VLab(vLabColumnItem).NewColumn)
 
                 Case ckLegendSLabNewColumn.Name
-                    sLabColumnItem = SLabOrder(cbLegendSLab.SelectedIndex + 1)
-                    LinkCheckBox(ckLegendSLabNewColumn, KM.Legend.SLab(sLabColumnItem).NewColumn)
+                    sLabColumnItem = _intArrayB(cbLegendSLab.SelectedIndex + 1)
+                    PlotRenderer3.SetFlagFromCheckBox(ckLegendSLabNewColumn, Plot.Legend.SLab(sLabColumnItem).NewColumn)
 
                 Case ckLegendGroupVertSpace.Name
-                    groupVSpaceItem = KM.Legend.GroupOrder(cbLegendGroup.SelectedIndex + 1)
-                    LinkCheckBox(ckLegendGroupVertSpace, spLegendGroupVertSpace, KM.Legend.GLab(groupVSpaceItem).ShowVertSpace)
+                    groupVSpaceItem = Plot.Legend.GroupOrder(cbLegendGroup.SelectedIndex + 1)
+                    PlotRenderer3.ToggleControlAndFlag(ckLegendGroupVertSpace, spLegendGroupVertSpace, Plot.Legend.GLab(groupVSpaceItem).ShowVertSpace)
 
                 Case ckLegendTLabVertSpace.Name
-                    tLabVSpaceItem = TLabOrder(cbLegendTLab.SelectedIndex + 1)
-                    LinkCheckBox(ckLegendTLabVertSpace, spLegendTLabVertSpace, KM.Legend.TLab(tLabVSpaceItem).ShowVertSpace)
+                    tLabVSpaceItem = _groupIndexMap(cbLegendTLab.SelectedIndex + 1)
+                    PlotRenderer3.ToggleControlAndFlag(ckLegendTLabVertSpace, spLegendTLabVertSpace, Plot.Legend.TLab(tLabVSpaceItem).ShowVertSpace)
 
                 Case ckLegendVLabVertSpace.Name
-                    vLabVSpaceItem = VLabOrder(cbLegendVLab.SelectedIndex + 1)
-                    LinkCheckBox(ckLegendVLabVertSpace, spLegendVLabVertSpace, KM.Legend.VLab(vLabVSpaceItem).ShowVertSpace)
+                    vLabVSpaceItem = _vLabOrder(cbLegendVLab.SelectedIndex + 1)
+                    PlotRenderer3.ToggleControlAndFlag(ckLegendVLabVertSpace, spLegendVLabVertSpace, Plot.Legend.VLab(vLabVSpaceItem).ShowVertSpace)
 
                 Case ckLegendSLabVertSpace.Name
-                    sLabVSpaceItem = SLabOrder(cbLegendSLab.SelectedIndex + 1)
-                    LinkCheckBox(ckLegendSLabVertSpace, spLegendSLabVertSpace, KM.Legend.SLab(sLabVSpaceItem).ShowVertSpace)
+                    sLabVSpaceItem = _intArrayB(cbLegendSLab.SelectedIndex + 1)
+                    PlotRenderer3.ToggleControlAndFlag(ckLegendSLabVertSpace, spLegendSLabVertSpace, Plot.Legend.SLab(sLabVSpaceItem).ShowVertSpace)
 
                 Case ckLegendGroupTitle.Name
-                    groupTitleItem = KM.Legend.GroupOrder(cbLegendGroup.SelectedIndex + 1)
-                    LinkCheckBox(ckLegendGroupTitle, pnLegendGroupTitle, KM.Legend.GLab(groupTitleItem).CustomTitle)
+                    groupTitleItem = Plot.Legend.GroupOrder(cbLegendGroup.SelectedIndex + 1)
+                    PlotRenderer3.ToggleControlAndFlag(ckLegendGroupTitle, pnLegendGroupTitle, Plot.Legend.GLab(groupTitleItem).CustomTitle)
 
                 Case ckLegendTLabTitle.Name
-                    tLabTitleItem = TLabOrder(cbLegendTLab.SelectedIndex + 1)
-                    LinkCheckBox(ckLegendTLabTitle, pnLegendTLabTitle, KM.Legend.TLab(tLabTitleItem).CustomTitle)
+                    tLabTitleItem = _groupIndexMap(cbLegendTLab.SelectedIndex + 1)
+                    PlotRenderer3.ToggleControlAndFlag(ckLegendTLabTitle, pnLegendTLabTitle, Plot.Legend.TLab(tLabTitleItem).CustomTitle)
 
                 Case ckLegendVLabTitle.Name
-                    vLabTitleItem = VLabOrder(cbLegendVLab.SelectedIndex + 1)
-                    LinkCheckBox(ckLegendVLabTitle, pnLegendVLabTitle, KM.Legend.VLab(vLabTitleItem).CustomTitle)
+                    vLabTitleItem = _vLabOrder(cbLegendVLab.SelectedIndex + 1)
+                    PlotRenderer3.ToggleControlAndFlag(ckLegendVLabTitle, pnLegendVLabTitle, Plot.Legend.VLab(vLabTitleItem).CustomTitle)
 
                 Case ckLegendSLabTitle.Name
-                    sLabTitleItem = SLabOrder(cbLegendSLab.SelectedIndex + 1)
-                    LinkCheckBox(ckLegendSLabTitle, pnLegendSLabTitle, KM.Legend.SLab(sLabTitleItem).CustomTitle)
+                    sLabTitleItem = _intArrayB(cbLegendSLab.SelectedIndex + 1)
+                    PlotRenderer3.ToggleControlAndFlag(ckLegendSLabTitle, pnLegendSLabTitle, Plot.Legend.SLab(sLabTitleItem).CustomTitle)
 
                 Case ckLegendGroups.Name
                     ' Three controls are tied to ShowGroups here: both group panels and the group
                     ' list combo.
-                    LinkCheckBox(ckLegendGroups, pnLegendGroups, pnLegendGroupProps, cbLegendGroupList, KM.Legend.ShowGroups)
+                    PlotRenderer3.ToggleControlAndFlag(ckLegendGroups, pnLegendGroups, pnLegendGroupProps, Plot.Legend.ShowGroups)
+                    cbLegendGroupList.Enabled = pnLegendGroups.Enabled
 
                 Case ckLegendGroupFont.Name
-                    groupFontItem = KM.Legend.GroupOrder(cbLegendGroup.SelectedIndex + 1)
-                    LinkCheckBox(ckLegendGroupFont, btLegendGroupFont, KM.Legend.GLab(groupFontItem).CustomFont)
+                    groupFontItem = Plot.Legend.GroupOrder(cbLegendGroup.SelectedIndex + 1)
+                    PlotRenderer3.ToggleControlAndFlag(ckLegendGroupFont, btLegendGroupFont, Plot.Legend.GLab(groupFontItem).CustomFont)
 
                 Case ckLegendGroupLabel.Name
-                    groupLabelItem = KM.Legend.GroupOrder(cbLegendGroup.SelectedIndex + 1)
-                    LinkCheckBox(ckLegendGroupLabel, txLegendGroupLabel, KM.Legend.GLab(groupLabelItem).CustomLabel)
+                    groupLabelItem = Plot.Legend.GroupOrder(cbLegendGroup.SelectedIndex + 1)
+                    PlotRenderer3.ToggleControlAndFlag(ckLegendGroupLabel, txLegendGroupLabel, Plot.Legend.GLab(groupLabelItem).CustomLabel)
 
                 Case ckLegendGroupLayout.Name
-                    groupLayoutItem = KM.Legend.GroupOrder(cbLegendGroup.SelectedIndex + 1)
-                    LinkCheckBox(ckLegendGroupLayout, btLegendGroupLayout, KM.Legend.GLab(groupLayoutItem).CustomLayout)
+                    groupLayoutItem = Plot.Legend.GroupOrder(cbLegendGroup.SelectedIndex + 1)
+                    PlotRenderer3.ToggleControlAndFlag(ckLegendGroupLayout, btLegendGroupLayout, Plot.Legend.GLab(groupLayoutItem).CustomLayout)
 
                 Case ckLegendGroupWidth.Name
-                    groupWidthItem = KM.Legend.GroupOrder(cbLegendGroup.SelectedIndex + 1)
-                    LinkCheckBox(ckLegendGroupWidth, spLegendGroupWidth, KM.Legend.GLab(groupWidthItem).CustomWidth)
+                    groupWidthItem = Plot.Legend.GroupOrder(cbLegendGroup.SelectedIndex + 1)
+                    PlotRenderer3.ToggleControlAndFlag(ckLegendGroupWidth, spLegendGroupWidth, Plot.Legend.GLab(groupWidthItem).CustomWidth)
 
                 Case ckLegendGroupLength.Name
-                    groupLengthItem = KM.Legend.GroupOrder(cbLegendGroup.SelectedIndex + 1)
-                    LinkCheckBox(ckLegendGroupLength, spLegendGroupLength, KM.Legend.GLab(groupLengthItem).CustomLength)
+                    groupLengthItem = Plot.Legend.GroupOrder(cbLegendGroup.SelectedIndex + 1)
+                    PlotRenderer3.ToggleControlAndFlag(ckLegendGroupLength, spLegendGroupLength, Plot.Legend.GLab(groupLengthItem).CustomLength)
 
                 Case ckLegendTLabFont.Name
-                    tLabFontItem = TLabOrder(cbLegendTLab.SelectedIndex + 1)
-                    LinkCheckBox(ckLegendTLabFont, btLegendTLabFont, KM.Legend.TLab(tLabFontItem).CustomFont)
+                    tLabFontItem = _groupIndexMap(cbLegendTLab.SelectedIndex + 1)
+                    PlotRenderer3.ToggleControlAndFlag(ckLegendTLabFont, btLegendTLabFont, Plot.Legend.TLab(tLabFontItem).CustomFont)
 
                 Case ckLegendTLabByGroups.Name
-                    tLabByGroupsItem = TLabOrder(cbLegendTLab.SelectedIndex + 1)
-                    LinkCheckBox(ckLegendTLabByGroups, pnLegendTLabByGroups, KM.Legend.TLab(tLabByGroupsItem).ShowByGroups)
+                    tLabByGroupsItem = _groupIndexMap(cbLegendTLab.SelectedIndex + 1)
+                    PlotRenderer3.ToggleControlAndFlag(ckLegendTLabByGroups, pnLegendTLabByGroups, Plot.Legend.TLab(tLabByGroupsItem).ShowByGroups)
 
                 Case ckLegendTLabLayout.Name
-                    tLabLayoutItem = TLabOrder(cbLegendTLab.SelectedIndex + 1)
-                    LinkCheckBox(ckLegendTLabLayout, btLegendTLabLayout, KM.Legend.TLab(tLabLayoutItem).CustomLayout)
+                    tLabLayoutItem = _groupIndexMap(cbLegendTLab.SelectedIndex + 1)
+                    PlotRenderer3.ToggleControlAndFlag(ckLegendTLabLayout, btLegendTLabLayout, Plot.Legend.TLab(tLabLayoutItem).CustomLayout)
 
                 Case ckLegendTLabWidth.Name
-                    tLabWidthItem = TLabOrder(cbLegendTLab.SelectedIndex + 1)
-                    LinkCheckBox(ckLegendTLabWidth, spLegendTLabWidth, KM.Legend.TLab(tLabWidthItem).CustomWidth)
+                    tLabWidthItem = _groupIndexMap(cbLegendTLab.SelectedIndex + 1)
+                    PlotRenderer3.ToggleControlAndFlag(ckLegendTLabWidth, spLegendTLabWidth, Plot.Legend.TLab(tLabWidthItem).CustomWidth)
 
                 Case ckLegendTLabLength.Name
-                    tLabLengthItem = TLabOrder(cbLegendTLab.SelectedIndex + 1)
-                    LinkCheckBox(ckLegendTLabLength, spLegendTLabLength, KM.Legend.TLab(tLabLengthItem).CustomLength)
+                    tLabLengthItem = _groupIndexMap(cbLegendTLab.SelectedIndex + 1)
+                    PlotRenderer3.ToggleControlAndFlag(ckLegendTLabLength, spLegendTLabLength, Plot.Legend.TLab(tLabLengthItem).CustomLength)
 
                 Case ckLegendVLabFont.Name
-                    vLabFontItem = VLabOrder(cbLegendVLab.SelectedIndex + 1)
-                    LinkCheckBox(ckLegendVLabFont, btLegendVLabFont, KM.Legend.VLab(vLabFontItem).CustomFont)
+                    vLabFontItem = _vLabOrder(cbLegendVLab.SelectedIndex + 1)
+                    PlotRenderer3.ToggleControlAndFlag(ckLegendVLabFont, btLegendVLabFont, Plot.Legend.VLab(vLabFontItem).CustomFont)
 
                 Case ckLegendVLabLayout.Name
-                    vLabLayoutItem = VLabOrder(cbLegendVLab.SelectedIndex + 1)
-                    LinkCheckBox(ckLegendVLabLayout, btLegendVLabLayout, KM.Legend.VLab(vLabLayoutItem).CustomLayout)
+                    vLabLayoutItem = _vLabOrder(cbLegendVLab.SelectedIndex + 1)
+                    PlotRenderer3.ToggleControlAndFlag(ckLegendVLabLayout, btLegendVLabLayout, Plot.Legend.VLab(vLabLayoutItem).CustomLayout)
 
                 Case ckLegendVLabWidth.Name
-                    vLabWidthItem = VLabOrder(cbLegendVLab.SelectedIndex + 1)
-                    LinkCheckBox(ckLegendVLabWidth, spLegendVLabWidth, KM.Legend.VLab(vLabWidthItem).CustomWidth)
+                    vLabWidthItem = _vLabOrder(cbLegendVLab.SelectedIndex + 1)
+                    PlotRenderer3.ToggleControlAndFlag(ckLegendVLabWidth, spLegendVLabWidth, Plot.Legend.VLab(vLabWidthItem).CustomWidth)
 
                 Case ckLegendVLabLength.Name
-                    vLabLengthItem = VLabOrder(cbLegendVLab.SelectedIndex + 1)
-                    LinkCheckBox(ckLegendVLabLength, spLegendVLabLength, KM.Legend.VLab(vLabLengthItem).CustomLength)
+                    vLabLengthItem = _vLabOrder(cbLegendVLab.SelectedIndex + 1)
+                    PlotRenderer3.ToggleControlAndFlag(ckLegendVLabLength, spLegendVLabLength, Plot.Legend.VLab(vLabLengthItem).CustomLength)
 
                 Case ckLegendSLabFont.Name
-                    sLabFontItem = SLabOrder(cbLegendSLab.SelectedIndex + 1)
-                    LinkCheckBox(ckLegendSLabFont, btLegendSLabFont, KM.Legend.SLab(sLabFontItem).CustomFont)
+                    sLabFontItem = _intArrayB(cbLegendSLab.SelectedIndex + 1)
+                    PlotRenderer3.ToggleControlAndFlag(ckLegendSLabFont, btLegendSLabFont, Plot.Legend.SLab(sLabFontItem).CustomFont)
 
                 Case ckLegendSLabLayout.Name
-                    sLabLayoutItem = SLabOrder(cbLegendSLab.SelectedIndex + 1)
-                    LinkCheckBox(ckLegendSLabLayout, btLegendSLabLayout, KM.Legend.SLab(sLabLayoutItem).CustomLayout)
+                    sLabLayoutItem = _intArrayB(cbLegendSLab.SelectedIndex + 1)
+                    PlotRenderer3.ToggleControlAndFlag(ckLegendSLabLayout, btLegendSLabLayout, Plot.Legend.SLab(sLabLayoutItem).CustomLayout)
 
                 Case ckLegendSLabSize.Name
-                    sLabSizeItem = SLabOrder(cbLegendSLab.SelectedIndex + 1)
-                    LinkCheckBox(ckLegendSLabSize, pnLegendSLabSize, KM.Legend.SLab(sLabSizeItem).CustomSize)
+                    sLabSizeItem = _intArrayB(cbLegendSLab.SelectedIndex + 1)
+                    PlotRenderer3.ToggleControlAndFlag(ckLegendSLabSize, pnLegendSLabSize, Plot.Legend.SLab(sLabSizeItem).CustomSize)
 
                 ' Title1 and Title2 are indexed by the same 0 to 3 numbers used for the axis check
                 ' boxes above.
                 Case ckTitle1_2.Name
-                    LinkCheckBox(ckTitle1_2, pnTitle1_2, KM.Labs.Title1(2).Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckTitle1_2, pnTitle1_2, Plot.Labs.Title1(2).Active)
 
                 Case ckTitle2_2.Name
-                    LinkCheckBox(ckTitle2_2, pnTitle2_2, KM.Labs.Title2(2).Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckTitle2_2, pnTitle2_2, Plot.Labs.Title2(2).Active)
 
                 Case ckTitle1_3.Name
-                    LinkCheckBox(ckTitle1_3, pnTitle1_3, KM.Labs.Title1(3).Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckTitle1_3, pnTitle1_3, Plot.Labs.Title1(3).Active)
 
                 Case ckTitle2_3.Name
-                    LinkCheckBox(ckTitle2_3, pnTitle2_3, KM.Labs.Title2(3).Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckTitle2_3, pnTitle2_3, Plot.Labs.Title2(3).Active)
 
                 Case ckTitle1_0.Name
-                    LinkCheckBox(ckTitle1_0, pnTitle1_0, KM.Labs.Title1(0).Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckTitle1_0, pnTitle1_0, Plot.Labs.Title1(0).Active)
 
                 Case ckTitle2_0.Name
-                    LinkCheckBox(ckTitle2_0, pnTitle2_0, KM.Labs.Title2(0).Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckTitle2_0, pnTitle2_0, Plot.Labs.Title2(0).Active)
 
                 Case ckTitle1_1.Name
-                    LinkCheckBox(ckTitle1_1, pnTitle1_1, KM.Labs.Title1(1).Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckTitle1_1, pnTitle1_1, Plot.Labs.Title1(1).Active)
 
                 Case ckTitle2_1.Name
-                    LinkCheckBox(ckTitle2_1, pnTitle2_1, KM.Labs.Title2(1).Active)
+                    PlotRenderer3.ToggleControlAndFlag(ckTitle2_1, pnTitle2_1, Plot.Labs.Title2(1).Active)
 
             End Select
             ' This runs after every case, and also when no case matched, but only while
             ' RunCheckBoxClick is True.
-            UpdatePlot()
+            StartBackgroundRedraw()
         End If
 
     End Sub
