@@ -26,12 +26,12 @@ Partial Public Class ProbPlotFrm
 			AddHandler CheckedListBox6.ItemCheck, AddressOf OnItemCheck
 			AddHandler CheckedListBox7.ItemCheck, AddressOf OnItemCheck
 			' One click handler serves all six list buttons.
-			AddHandler Button02.Click, AddressOf OnListButtonClick
-			AddHandler ButtonSlot42.Click, AddressOf OnListButtonClick
-			AddHandler Button053.Click, AddressOf OnListButtonClick
-			AddHandler ButtonSlot43.Click, AddressOf OnListButtonClick
-			AddHandler Button03.Click, AddressOf OnListButtonClick
-			AddHandler ButtonSlot44.Click, AddressOf OnListButtonClick
+			AddHandler Button02.Click, AddressOf ButtonClick
+			AddHandler ButtonSlot42.Click, AddressOf ButtonClick
+			AddHandler Button053.Click, AddressOf ButtonClick
+			AddHandler ButtonSlot43.Click, AddressOf ButtonClick
+			AddHandler Button03.Click, AddressOf ButtonClick
+			AddHandler ButtonSlot44.Click, AddressOf ButtonClick
 		End If
 
 		' Only indexes 1 to 4 are filled here. Index 0 is not assigned by this method.

@@ -25,12 +25,12 @@ Partial Class SurfacePlot3DFrm
          AddHandler GetCheckedListBox47().ItemCheck, AddressOf LegendItemChecked
          AddHandler GetCheckedListBox48().ItemCheck, AddressOf LegendItemChecked
          ' Six buttons share one click handler, which can tell them apart only by sender.
-         AddHandler ButtonSlot1.Click, AddressOf OnListButtonClick
-         AddHandler Button023.Click, AddressOf OnListButtonClick
-         AddHandler ButtonSlot4.Click, AddressOf OnListButtonClick
-         AddHandler Button032.Click, AddressOf OnListButtonClick
-         AddHandler ButtonSlot2.Click, AddressOf OnListButtonClick
-         AddHandler Button043.Click, AddressOf OnListButtonClick
+         AddHandler ButtonSlot1.Click, AddressOf HistoryClick
+         AddHandler Button023.Click, AddressOf HistoryClick
+         AddHandler ButtonSlot4.Click, AddressOf HistoryClick
+         AddHandler Button032.Click, AddressOf HistoryClick
+         AddHandler ButtonSlot2.Click, AddressOf HistoryClick
+         AddHandler Button043.Click, AddressOf HistoryClick
          ' These radios get their handler before SurfacePlot sets them further down, so checking a
          ' radio during load already runs OnSurfaceZoneChanged. RadioButton raises CheckedChanged
          ' for the button that loses its check as well as for the one that gains it, so one switch

@@ -80,68 +80,68 @@ Partial Public Class SurfacePlot3DFrm
 
          Case Button03.Name
             CurrentItemId = 1
-            AxisHelper.EditTextLine(Button03, SurfacePlot.Labs.Title1(3), StringTable.ReadString(48287), FormType)
+            AxisHelper.EditTextFormat(Button03, SurfacePlot.Labs.Title1(3), StringTable.ReadString(48287), FormType)
          Case Button05.Name
             CurrentItemId = 2
-            AxisHelper.EditTextLine(Button05, SurfacePlot.Labs.Title2(3), StringTable.ReadString(48354), FormType)
+            AxisHelper.EditTextFormat(Button05, SurfacePlot.Labs.Title2(3), StringTable.ReadString(48354), FormType)
          Case Button062.Name
             CurrentItemId = 3
-            AxisHelper.EditTextLine(Button062, SurfacePlot.Labs.Title1(2), StringTable.ReadString(48421), FormType)
+            AxisHelper.EditTextFormat(Button062, SurfacePlot.Labs.Title1(2), StringTable.ReadString(48421), FormType)
          Case Button04.Name
             CurrentItemId = 4
-            AxisHelper.EditTextLine(Button04, SurfacePlot.Labs.Title2(2), StringTable.ReadString(48494), FormType)
+            AxisHelper.EditTextFormat(Button04, SurfacePlot.Labs.Title2(2), StringTable.ReadString(48494), FormType)
 
          Case Button02.Name
             CurrentItemId = 9
-            AxisHelper.EditTextLine(Button02, SurfacePlot.Legend.Label, StringTable.ReadString(48847), FormType)
+            AxisHelper.EditTextFormat(Button02, SurfacePlot.Legend.Label, StringTable.ReadString(48847), FormType)
 
          Case Button36.Name
             CurrentItemId = 34
-            AxisHelper.EditTextLine(Button36, SurfacePlot.Legend.Label2, StringTable.ReadString(48910), FormType)
+            AxisHelper.EditTextFormat(Button36, SurfacePlot.Legend.Label2, StringTable.ReadString(48910), FormType)
 
          Case Button132.Name
             CurrentItemId = 10
-            AxisHelper.EditTextLine(Button132, SurfacePlot.Axis(0).Ref.Label, StringTable.ReadString(345146), FormType)
+            AxisHelper.EditTextFormat(Button132, SurfacePlot.Axis(0).Ref.Label, StringTable.ReadString(345146), FormType)
          Case Button15.Name
             CurrentItemId = 11
-            AxisHelper.EditTextLine(Button15, SurfacePlot.Axis(1).Ref.Label, StringTable.ReadString(345237), FormType)
+            AxisHelper.EditTextFormat(Button15, SurfacePlot.Axis(1).Ref.Label, StringTable.ReadString(345237), FormType)
          Case Button17.Name
             CurrentItemId = 12
-            AxisHelper.EditTextLine(Button17, SurfacePlot.Axis(3).Ref.Label, StringTable.ReadString(345326), FormType)
+            AxisHelper.EditTextFormat(Button17, SurfacePlot.Axis(3).Ref.Label, StringTable.ReadString(345326), FormType)
          Case Button14.Name
             CurrentItemId = 13
-            AxisHelper.EditTextLine(Button14, SurfacePlot.Axis(2).Ref.Label, StringTable.ReadString(345415), FormType)
+            AxisHelper.EditTextFormat(Button14, SurfacePlot.Axis(2).Ref.Label, StringTable.ReadString(345415), FormType)
          Case Axis4RefTextButton.Name
             CurrentItemId = 60
-            AxisHelper.EditTextLine(Axis4RefTextButton, SurfacePlot.Axis(4).Ref.Label, StringTable.ReadString(345506), FormType)
+            AxisHelper.EditTextFormat(Axis4RefTextButton, SurfacePlot.Axis(4).Ref.Label, StringTable.ReadString(345506), FormType)
          Case Button072.Name
             CurrentItemId = 14
-            AxisHelper.EditTextLine(Button072, SurfacePlot.Axis(0).Label, StringTable.ReadString(345597), FormType)
+            AxisHelper.EditTextFormat(Button072, SurfacePlot.Axis(0).Label, StringTable.ReadString(345597), FormType)
          Case Button13.Name
             CurrentItemId = 15
-            AxisHelper.EditTextLine(Button13, SurfacePlot.Axis(1).Label, StringTable.ReadString(345678), FormType)
+            AxisHelper.EditTextFormat(Button13, SurfacePlot.Axis(1).Label, StringTable.ReadString(345678), FormType)
          Case Button08.Name
             CurrentItemId = 16
-            AxisHelper.EditTextLine(Button08, SurfacePlot.Axis(3).Label, StringTable.ReadString(345757), FormType)
+            AxisHelper.EditTextFormat(Button08, SurfacePlot.Axis(3).Label, StringTable.ReadString(345757), FormType)
          Case Button11.Name
             CurrentItemId = 17
-            AxisHelper.EditTextLine(Button11, SurfacePlot.Axis(2).Label, StringTable.ReadString(345836), FormType)
+            AxisHelper.EditTextFormat(Button11, SurfacePlot.Axis(2).Label, StringTable.ReadString(345836), FormType)
          Case Axis4TextButton.Name
             CurrentItemId = 18
-            AxisHelper.EditTextLine(Axis4TextButton, SurfacePlot.Axis(4).Label, StringTable.ReadString(345917), FormType)
+            AxisHelper.EditTextFormat(Axis4TextButton, SurfacePlot.Axis(4).Label, StringTable.ReadString(345917), FormType)
 
          Case Button013.Name
             CurrentItemId = 19
-            AxisHelper.EditTextLine(Button013, SurfacePlot.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), FormType)
+            AxisHelper.EditTextFormat(Button013, SurfacePlot.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), FormType)
          Case ButtonControl14.Name
             CurrentItemId = 26
-            AxisHelper.EditTextLine(ButtonControl14, SurfacePlot.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), FormType)
+            AxisHelper.EditTextFormat(ButtonControl14, SurfacePlot.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), FormType)
          Case ButtonControl31.Name
             CurrentItemId = 27
             ' List position n maps through _vLabIndexMap(n + 1). With nothing selected,
             ' SelectedIndex is -1, so entry 0 of the map is read.
             vTextIndex = _vLabIndexMap(CheckedListBox45.SelectedIndex + 1)
-            AxisHelper.EditTextLine(ButtonControl31, SurfacePlot.Legend.ValueLabels2(vTextIndex).TxT, StringTable.ReadString(50023) & vTextIndex.ToString() & StringTable.ReadString(49767), FormType)
+            AxisHelper.EditTextFormat(ButtonControl31, SurfacePlot.Legend.ValueLabels2(vTextIndex).TxT, StringTable.ReadString(50023) & vTextIndex.ToString() & StringTable.ReadString(49767), FormType)
          Case ButtonControl13.Name
             CurrentItemId = 28
             ' This always edits VLab(0); the entry chosen in CheckedListBox45 is handled by
@@ -154,11 +154,11 @@ Partial Public Class SurfacePlot3DFrm
 
          Case ButtonControl20.Name
             CurrentItemId = 30
-            AxisHelper.EditTextLine(ButtonControl20, SurfacePlot.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), FormType)
+            AxisHelper.EditTextFormat(ButtonControl20, SurfacePlot.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), FormType)
          Case ButtonControl52.Name
             CurrentItemId = 31
             sTextIndex = _sLabIndexMap(CheckedListBox44.SelectedIndex + 1)
-            AxisHelper.EditTextLine(ButtonControl52, SurfacePlot.Legend.SymbolLabels(sTextIndex).TxT, StringTable.ReadString(50216) & sTextIndex.ToString() & StringTable.ReadString(49767), FormType)
+            AxisHelper.EditTextFormat(ButtonControl52, SurfacePlot.Legend.SymbolLabels(sTextIndex).TxT, StringTable.ReadString(50216) & sTextIndex.ToString() & StringTable.ReadString(49767), FormType)
          Case ButtonControl19.Name
             CurrentItemId = 32
             AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank3, 3, StringTable.ReadString(50257), SurfacePlot.Legend.SymbolLabels(0).TxT, FormType)
@@ -170,7 +170,7 @@ Partial Public Class SurfacePlot3DFrm
          Case Button51.Name
             CurrentItemId = 39
             vTitleIndex = _vLabIndexMap(CheckedListBox45.SelectedIndex + 1)
-            AxisHelper.EditTextLine(Button51, SurfacePlot.Legend.ValueLabels2(vTitleIndex).Title, StringTable.ReadString(50526), FormType)
+            AxisHelper.EditTextFormat(Button51, SurfacePlot.Legend.ValueLabels2(vTitleIndex).Title, StringTable.ReadString(50526), FormType)
          Case Button50.Name
             CurrentItemId = 40
             vTitleLayoutIndex = _vLabIndexMap(CheckedListBox45.SelectedIndex + 1)
@@ -179,7 +179,7 @@ Partial Public Class SurfacePlot3DFrm
          Case ButtonB.Name
             CurrentItemId = 41
             sTitleIndex = _sLabIndexMap(CheckedListBox44.SelectedIndex + 1)
-            AxisHelper.EditTextLine(Button51, SurfacePlot.Legend.SymbolLabels(sTitleIndex).Title, StringTable.ReadString(50526), FormType)
+            AxisHelper.EditTextFormat(Button51, SurfacePlot.Legend.SymbolLabels(sTitleIndex).Title, StringTable.ReadString(50526), FormType)
          Case ButtonA.Name
             CurrentItemId = 42
             sTitleLayoutIndex = _sLabIndexMap(CheckedListBox44.SelectedIndex + 1)
@@ -252,7 +252,7 @@ Partial Public Class SurfacePlot3DFrm
             CurrentItemId = 321
             ' List position n edits Comments(n + 1), the same +1 offset the add and remove cases
             ' use.
-            AxisHelper.EditTextLine(ButtonSlot3, SurfacePlot.Labs.Comments(CheckedListBox48.SelectedIndex + 1), StringTable.ReadString(51897), FormType)
+            AxisHelper.EditTextFormat(ButtonSlot3, SurfacePlot.Labs.Comments(CheckedListBox48.SelectedIndex + 1), StringTable.ReadString(51897), FormType)
 
          Case ButtonSlot1.Name
             ' The new reference line goes at index NumLines after the count grows; ReDim Preserve
