@@ -119,58 +119,58 @@ Partial Public NotInheritable Class BoxPlotFrm
         Dim Nm As String = b.Name
         Dim LineStyle As New LineGroupsStructure
         ' The sender is matched by control name, so each split button must keep a distinct Name.
-        If Nm = PopTypeBackColor.Name Then
-            PlotRenderer3.DrawLinePreview(Sel, PopTypeBackColor, _boxPlot.PlotData.BackgroundFrame)
-        ElseIf Nm = PopTypeLine1.Name Then
-            PlotRenderer3.DrawLinePreview(Sel, PopTypeLine1, _boxPlot.Axis(0).Line)
-        ElseIf Nm = PopTypeLine2.Name Then
-            PlotRenderer3.DrawLinePreview(Sel, PopTypeLine2, _boxPlot.Axis(1).Line)
-        ElseIf Nm = PopTypeLine3.Name Then
-            PlotRenderer3.DrawLinePreview(Sel, PopTypeLine3, _boxPlot.Axis(2).Line)
-        ElseIf Nm = PopTypeLine4.Name Then
-            PlotRenderer3.DrawLinePreview(Sel, PopTypeLine4, _boxPlot.Axis(3).Line)
-        ElseIf Nm = PopTypeBox1.Name Then
+        If Nm = SplitButton12.Name Then
+            PlotRenderer3.DrawLinePreview(Sel, SplitButton12, _boxPlot.PlotData.BackgroundFrame)
+        ElseIf Nm = SplitButton03.Name Then
+            PlotRenderer3.DrawLinePreview(Sel, SplitButton03, _boxPlot.Axis(0).Line)
+        ElseIf Nm = SplitButton29.Name Then
+            PlotRenderer3.DrawLinePreview(Sel, SplitButton29, _boxPlot.Axis(1).Line)
+        ElseIf Nm = SplitButton30.Name Then
+            PlotRenderer3.DrawLinePreview(Sel, SplitButton30, _boxPlot.Axis(2).Line)
+        ElseIf Nm = SplitButton22.Name Then
+            PlotRenderer3.DrawLinePreview(Sel, SplitButton22, _boxPlot.Axis(3).Line)
+        ElseIf Nm = SplitButton1.Name Then
             ' Grp is set to 0 before the preview call, so that call sees the line with group 0.
             _boxPlot.Box.Side(0).ConnectBetween.Line.Grp = 0
-            PlotRenderer3.DrawLinePreview(Sel, PopTypeBox1, _boxPlot.Box.Side(0).ConnectBetween.Line)
-        ElseIf Nm = PopTypeBox2.Name Then
+            PlotRenderer3.DrawLinePreview(Sel, SplitButton1, _boxPlot.Box.Side(0).ConnectBetween.Line)
+        ElseIf Nm = SplitButton2.Name Then
             _boxPlot.Box.ConnectBetween50.Line.Grp = 0
-            PlotRenderer3.DrawLinePreview(Sel, PopTypeBox2, _boxPlot.Box.ConnectBetween50.Line)
-        ElseIf Nm = PopTypeBox3.Name Then
+            PlotRenderer3.DrawLinePreview(Sel, SplitButton2, _boxPlot.Box.ConnectBetween50.Line)
+        ElseIf Nm = SplitButton3.Name Then
             _boxPlot.Box.Side(1).ConnectBetween.Line.Grp = 0
-            PlotRenderer3.DrawLinePreview(Sel, PopTypeBox3, _boxPlot.Box.Side(1).ConnectBetween.Line)
-        ElseIf Nm = PopTypeBox4.Name Then
+            PlotRenderer3.DrawLinePreview(Sel, SplitButton3, _boxPlot.Box.Side(1).ConnectBetween.Line)
+        ElseIf Nm = SplitButtonControl30.Name Then
             _boxPlot.Box.ConnectBetweenMeans.Line.Grp = 0
-            PlotRenderer3.DrawLinePreview(Sel, PopTypeBox4, _boxPlot.Box.ConnectBetweenMeans.Line)
-        ElseIf Nm = PopTypeLegBK.Name Then
-            PlotRenderer3.DrawLinePreview(Sel, PopTypeLegBK, _boxPlot.Legend.Frame)
-        ElseIf Nm = PopTypeGrid.Name Then
-            PlotRenderer3.DrawLinePreview(Sel, PopTypeGrid, _boxPlot.Axis(0).GridMajor.Line)
+            PlotRenderer3.DrawLinePreview(Sel, SplitButtonControl30, _boxPlot.Box.ConnectBetweenMeans.Line)
+        ElseIf Nm = ExportSplitButton.Name Then
+            PlotRenderer3.DrawLinePreview(Sel, ExportSplitButton, _boxPlot.Legend.Frame)
+        ElseIf Nm = SplitButton6.Name Then
+            PlotRenderer3.DrawLinePreview(Sel, SplitButton6, _boxPlot.Axis(0).GridMajor.Line)
             ' The copy is taken after the preview call, so axis 1 gets whatever that call left on
             ' axis 0.
             _boxPlot.Axis(1).GridMajor.Line = _boxPlot.Axis(0).GridMajor.Line.Clone
-        ElseIf Nm = PopTypeGridMoreX.Name Then
-            PlotRenderer3.DrawLinePreview(Sel, PopTypeGridMoreX, _boxPlot.Axis(0).GridMinor.Line)
+        ElseIf Nm = SplitButton5.Name Then
+            PlotRenderer3.DrawLinePreview(Sel, SplitButton5, _boxPlot.Axis(0).GridMinor.Line)
             _boxPlot.Axis(1).GridMinor.Line = _boxPlot.Axis(0).GridMinor.Line.Clone
-        ElseIf Nm = PopTypeGridY.Name Then
+        ElseIf Nm = SplitButton9.Name Then
             ' For the Y grid, axis 3 is the source and axis 2 mirrors it.
-            PlotRenderer3.DrawLinePreview(Sel, PopTypeGridY, _boxPlot.Axis(3).GridMajor.Line)
+            PlotRenderer3.DrawLinePreview(Sel, SplitButton9, _boxPlot.Axis(3).GridMajor.Line)
             _boxPlot.Axis(2).GridMajor.Line = _boxPlot.Axis(3).GridMajor.Line.Clone
-        ElseIf Nm = PopTypeGridMoreY.Name Then
-            PlotRenderer3.DrawLinePreview(Sel, PopTypeGridMoreY, _boxPlot.Axis(3).GridMinor.Line)
+        ElseIf Nm = SplitButton26.Name Then
+            PlotRenderer3.DrawLinePreview(Sel, SplitButton26, _boxPlot.Axis(3).GridMinor.Line)
             _boxPlot.Axis(2).GridMinor.Line = _boxPlot.Axis(3).GridMinor.Line.Clone
-        ElseIf Nm = PopDrawTick1L1.Name Then
-            PlotRenderer3.DrawLinePreview(Sel, PopDrawTick1L1, _boxPlot.GridLine1(1).Line)
-        ElseIf Nm = PopDrawTick2L1.Name Then
-            PlotRenderer3.DrawLinePreview(Sel, PopDrawTick2L1, _boxPlot.GridLine2(1).Line)
-        ElseIf Nm = PopDrawTick1L0.Name Then
-            PlotRenderer3.DrawLinePreview(Sel, PopDrawTick1L0, _boxPlot.GridLine1(0).Line)
-        ElseIf Nm = PopDrawTick2L0.Name Then
-            PlotRenderer3.DrawLinePreview(Sel, PopDrawTick2L0, _boxPlot.GridLine2(0).Line)
-        ElseIf Nm = PopTypeObs.Name Then
+        ElseIf Nm = SplitButton4.Name Then
+            PlotRenderer3.DrawLinePreview(Sel, SplitButton4, _boxPlot.GridLine1(1).Line)
+        ElseIf Nm = SplitButton32.Name Then
+            PlotRenderer3.DrawLinePreview(Sel, SplitButton32, _boxPlot.GridLine2(1).Line)
+        ElseIf Nm = SplitButton8.Name Then
+            PlotRenderer3.DrawLinePreview(Sel, SplitButton8, _boxPlot.GridLine1(0).Line)
+        ElseIf Nm = SplitButton7.Name Then
+            PlotRenderer3.DrawLinePreview(Sel, SplitButton7, _boxPlot.GridLine2(0).Line)
+        ElseIf Nm = SplitButton.Name Then
             ' Series lines are indexed from one; with no series selected, SelectedIndex is -1 and
             ' this reads Line(0).
-            PlotRenderer3.DrawLinePreview(Sel, PopTypeObs, _boxPlot.Line(cmboSeries.SelectedIndex + 1).Line)
+            PlotRenderer3.DrawLinePreview(Sel, SplitButton, _boxPlot.Line(cmboSeries.SelectedIndex + 1).Line)
         End If
         ' Runs after every click, even when no button name matched.
         Call RunBackgroundUpdate()
