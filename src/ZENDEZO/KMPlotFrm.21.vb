@@ -265,7 +265,7 @@ Partial Public NotInheritable Class KMPlotFrm
     End Sub
     Private Sub BindCheckBox(ByRef CB As CheckBox, ByRef CH1 As Control, ByRef CH2 As Integer)
         If _isLoaded = False Then
-            AddHandler CB.CheckedChanged, AddressOf cb_CheckChanged
+            AddHandler CB.CheckedChanged, AddressOf AnyCheckBoxClick
         End If
         ' Zero disables the dependent control and clears the box, and any nonzero value enables
         ' and checks it. Setting Checked can raise cb_CheckChanged.
@@ -277,7 +277,7 @@ Partial Public NotInheritable Class KMPlotFrm
     End Sub
     Private Sub BindCheckBox(ByRef CB As CheckBox, ByRef CH1 As Control, ByRef CH2 As Control, ByRef CH2val As Integer)
         If _isLoaded = False Then
-            AddHandler CB.CheckedChanged, AddressOf cb_CheckChanged
+            AddHandler CB.CheckedChanged, AddressOf AnyCheckBoxClick
         End If
         If CH2val = 0 Then
             CH1.Enabled = False : CH2.Enabled = False : CB.Checked = False
@@ -287,7 +287,7 @@ Partial Public NotInheritable Class KMPlotFrm
     End Sub
     Private Sub BindCheckBox(ByRef CB As CheckBox, ByRef CH1 As Control, ByRef CH2 As Control, ByRef CH3 As Control, ByRef CH3val As Integer)
         If _isLoaded = False Then
-            AddHandler CB.CheckedChanged, AddressOf cb_CheckChanged
+            AddHandler CB.CheckedChanged, AddressOf AnyCheckBoxClick
         End If
         If CH3val = 0 Then
             CH1.Enabled = False : CH2.Enabled = False : CH3.Enabled = False : CB.Checked = False
@@ -297,7 +297,7 @@ Partial Public NotInheritable Class KMPlotFrm
     End Sub
     Private Sub BindCheckBox(ByRef CB As CheckBox, ByRef Val As Integer)
         If _isLoaded = False Then
-            AddHandler CB.CheckedChanged, AddressOf cb_CheckChanged
+            AddHandler CB.CheckedChanged, AddressOf AnyCheckBoxClick
         End If
         If Val = 0 Then
             CB.Checked = False
@@ -307,15 +307,15 @@ Partial Public NotInheritable Class KMPlotFrm
     End Sub
     Private Sub BindCheckBoxPair(ByRef CB As CheckBox, ByRef CB2 As CheckBox, ByRef P As Panel, ByRef Val As Integer)
         If _isLoaded = False Then
-            AddHandler CB.CheckedChanged, AddressOf cb_CheckChanged
-            AddHandler CB2.CheckedChanged, AddressOf cb_CheckChanged
+            AddHandler CB.CheckedChanged, AddressOf AnyCheckBoxClick
+            AddHandler CB2.CheckedChanged, AddressOf AnyCheckBoxClick
         End If
         PlotRenderer3.SetCheckBoxesFromState(CB, CB2, P, Val)
     End Sub
     Private Sub BindCheckBoxPairPanels(ByRef CB As CheckBox, ByRef CB2 As CheckBox, ByRef P As Panel, ByRef P2 As Panel, ByRef Val As Integer)
         If _isLoaded = False Then
-            AddHandler CB.CheckedChanged, AddressOf cb_CheckChanged
-            AddHandler CB2.CheckedChanged, AddressOf cb_CheckChanged
+            AddHandler CB.CheckedChanged, AddressOf AnyCheckBoxClick
+            AddHandler CB2.CheckedChanged, AddressOf AnyCheckBoxClick
         End If
         PlotRenderer3.SetCheckBoxesFromState(CB, CB2, P, Val)
         ' The same state is applied to both panels.
