@@ -155,14 +155,14 @@ Partial Public NotInheritable Class ProbPlotFrm
                 Case BtnTrendEntry.Name
                     _operationCode = 23
                     Dim Trend As Integer = _groupIndexMap(LstTrends.SelectedIndex + 1)
-                    AxisHelper.EditTextFormat(BtnTrendEntry, _probPlot.Legend.TLab(Trend).TxT, "" & TrendName & "" & TrendLabels(Trend) & "", FormTypeIndex)
+                    AxisHelper.EditTextFormat(BtnTrendEntry, _probPlot.Legend.TLab(Trend).TxT, "" & TrendName & "" & _labelTexts4(Trend) & "", FormTypeIndex)
                 Case BtnTrendTitleFont.Name
                     _operationCode = 24
                     AxisHelper.EditTextLine(2, 3, "" & TrendName & "", _probPlot.Legend.TLab(0).TxT, FormTypeIndex)
                 Case BtnTrendEntryFont.Name
                     _operationCode = 25
                     Dim Trend As Integer = _groupIndexMap(LstTrends.SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, "" & TrendName & "" & TrendLabels(Trend) & "", _probPlot.Legend.TLab(Trend).TxT, FormTypeIndex)
+                    AxisHelper.EditTextLine(2, 3, "" & TrendName & "" & _labelTexts4(Trend) & "", _probPlot.Legend.TLab(Trend).TxT, FormTypeIndex)
                 Case BtnVarTitle.Name
                     _operationCode = 26
                     AxisHelper.EditTextFormat(BtnVarTitle, _probPlot.Legend.VLab(0).TxT, "", FormTypeIndex)
