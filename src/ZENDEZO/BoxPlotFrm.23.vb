@@ -133,6 +133,280 @@ Partial Public NotInheritable Class BoxPlotFrm
     End Sub
 
     ''' <summary>
+    ''' Shared CheckedChanged handler for the boxes that the check-box binding procedures wire up. Each
+    ''' case writes the box back into the _boxPlot setting it was loaded from and enables its controls
+    ''' the same way the binding procedure does; every change ends with a redraw.
+    ''' </summary>
+    Private Sub CheckBox2_CheckedChanged_1(ByVal sender As Object, ByVal e As EventArgs)
+        If Not _isReady Then Exit Sub
+        Select Case CType(sender, System.Windows.Forms.CheckBox).Name
+            Case checkBox4.Name
+                PlotRenderer3.SetFlagFromCheckBox(checkBox4, _boxPlot.Box.NumSections)
+            Case CheckBox063.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox063, PanelNC62, _boxPlot.Labs.Title1(2).Active)
+            Case CheckBox073.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox073, PanelNC5, _boxPlot.Labs.Title2(2).Active)
+            Case CheckBox09.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox09, PanelNC4, _boxPlot.Labs.Title1(3).Active)
+            Case CheckBox082.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox082, PanelNC3, _boxPlot.Labs.Title2(3).Active)
+            Case CheckBox45.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox45, PanelNC2, _boxPlot.Labs.Title1(0).Active)
+            Case CheckBox46.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox46, PanelNC1, _boxPlot.Labs.Title2(0).Active)
+            Case CheckBox37.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox37, PanelNC82, _boxPlot.Labs.Title1(1).Active)
+            Case CheckBox382.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox382, panelNC7, _boxPlot.Labs.Title2(1).Active)
+            Case LegendCheckBox.Name
+                PlotRenderer3.ToggleControlAndFlag(LegendCheckBox, Button052, _boxPlot.Box.Side(0).ShowBoxFill)
+            Case CheckBox053.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox053, Button082, _boxPlot.Box.Side(1).ShowBoxFill)
+            Case NotchCheckBox.Name
+                PlotRenderer3.ToggleControlAndFlag(NotchCheckBox, Button042, _boxPlot.Box.Side(0).ShowBoxBorder)
+            Case CheckBox092.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox092, Button122, _boxPlot.Box.Side(1).ShowBoxBorder)
+            Case CheckBox072.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox072, Panel02, _boxPlot.Box.Side(0).ShowWhisker)
+            Case CheckBox06.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox06, Panel03, _boxPlot.Box.Side(1).ShowWhisker)
+            Case CheckBox08.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox08, Panel042, _boxPlot.Box.Side(0).ShowCrossbar)
+            Case CheckBox022.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox022, Panel05, _boxPlot.Box.Side(1).ShowCrossbar)
+            Case CheckBox03.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox03, PanelNC13, _boxPlot.Box.ShowMedianLine)
+            Case CheckBox042.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox042, Button062, _boxPlot.Box.ShowMedianSymbol)
+            Case CheckBox13.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox13, ResetButton, _boxPlot.Box.ShowDotPlot)
+            Case CheckBoxSlot1.Name
+                PlotRenderer3.SetFlagFromCheckBox(CheckBoxSlot1, _boxPlot.Box.Jitter)
+            Case MedianCheckBox.Name
+                PlotRenderer3.ToggleControlAndFlag(MedianCheckBox, Button02, _boxPlot.Box.Side(0).ShowMildOutliers)
+            Case CheckBox10.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox10, Button13, _boxPlot.Box.Side(1).ShowMildOutliers)
+            Case OutlierCheckBox.Name
+                PlotRenderer3.ToggleControlAndFlag(OutlierCheckBox, Button01, _boxPlot.Box.Side(0).ShowSevereOutliers)
+            Case CheckBox112.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox112, Button143, _boxPlot.Box.Side(1).ShowSevereOutliers)
+            Case CheckBox122.Name
+                PlotRenderer3.SetFlagFromCheckBox(CheckBox122, _boxPlot.Box.Notched)
+            Case CheckBoxControl1.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxControl1, PanelControl9, _boxPlot.DataLabel.Active)
+            Case CheckBoxSlot4.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxSlot4, GetButtonOrange12(), _boxPlot.Density.ShowDensity)
+            Case CheckBoxSlot2.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxSlot2, ButtonSlot3, _boxPlot.Density.ShowFill)
+            Case CheckBoxSlot3.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxSlot3, ButtonSlot42, _boxPlot.Density.ShowBorder)
+            Case CheckBox11.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox11, GetButtonOrange5(), _boxPlot.HP.Active)
+            Case CheckBox7.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox7, button1, _boxPlot.HP.Histo.ActiveFill)
+            Case CheckBox9.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox9, Panel112, _boxPlot.HP.Histo.ActiveLine)
+            Case CheckBox132.Name
+                PlotRenderer3.SetFlagFromCheckBox(CheckBox132, _boxPlot.HP.InteriorLines)
+            Case CheckBox19.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox19, Panel032, _boxPlot.Axis(0).Label.Active)
+            Case CheckBox18.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox18, Panel24, _boxPlot.Axis(1).Label.Active)
+            Case CheckBox24.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox24, Panel10, _boxPlot.Axis(2).Label.Active)
+            Case CheckBox172.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox172, Panel202, _boxPlot.Axis(3).Label.Active)
+            Case CheckBox212.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox212, Panel04, _boxPlot.Axis(0).Line.Active)
+            Case CheckBox202.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox202, panel28, _boxPlot.Axis(1).Line.Active)
+            Case CheckBox232.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox232, panelNC10, _boxPlot.Axis(2).Line.Active)
+            Case CheckBox222.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox222, PanelNC93, _boxPlot.Axis(3).Line.Active)
+            Case CheckBoxSlot26.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxSlot26, PanelSlot21, _boxPlot.Axis(0).Ref.Active)
+            Case CheckBoxSlot33.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxSlot33, PanelSlot27, _boxPlot.Axis(1).Ref.Active)
+            Case CheckBoxSlot09.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxSlot09, PanelSlot02, _boxPlot.Axis(2).Ref.Active)
+            Case CheckBox15.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox15, PanelSlot06, _boxPlot.Axis(3).Ref.Active)
+            Case CheckBoxControl6.Name
+                PlotRenderer3.SetFlagFromCheckBox(CheckBoxControl6, _boxPlot.ReverseGroupAxisOrder)
+            Case CheckBoxSlot32.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxSlot32, ButtonSlot18, _boxPlot.Axis(0).TickMajor.Active)
+            Case CheckBoxSlot25.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxSlot25, ButtonSlot19, _boxPlot.Axis(1).TickMajor.Active)
+            Case CheckBoxSlot16.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxSlot16, ButtonSlot11, _boxPlot.Axis(0).TickMinor.Active)
+            Case CheckBoxSlot15.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxSlot15, ButtonSlot12, _boxPlot.Axis(1).TickMinor.Active)
+            Case CheckBoxSlot01.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxSlot01, Button7, _boxPlot.Axis(2).TickMajor.Active)
+            Case CheckBoxSlot05.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxSlot05, Button5, _boxPlot.Axis(3).TickMajor.Active)
+            Case CheckBox1.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox1, SplitButton12, _boxPlot.PlotData.ShowBackgroundFrame)
+            Case CheckBox26.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox26, panel62, _boxPlot.PlotData.ShowBackgroundFill)
+            Case checkBox3.Name
+                PlotRenderer3.ToggleControlAndFlag(checkBox3, Panel53, _boxPlot.PlotData.ShowInteriorFill)
+            Case GetCheckBoxControl24().Name
+                PlotRenderer3.SetFlagFromCheckBox(GetCheckBoxControl24(), _boxPlot.OverlayAddedPlots)
+            Case CheckBoxControl5.Name
+                PlotRenderer3.SetFlagFromCheckBox(CheckBoxControl5, _boxPlot.OverlaySubgroups)
+            Case CheckReverseSubgroupOrder.Name
+                PlotRenderer3.SetFlagFromCheckBox(CheckReverseSubgroupOrder, _boxPlot.ReverseSubGroupOrder)
+            Case GetCheckBoxNC8().Name
+                PlotRenderer3.ToggleControlAndFlag(GetCheckBoxNC8(), GetSplitButton1(), GetButtonNC3(), _boxPlot.Box.Side(0).ShowConnectBetween)
+            Case GetCheckBoxNC7().Name
+                PlotRenderer3.ToggleControlAndFlag(GetCheckBoxNC7(), GetSplitButton2(), GetButtonNC1(), _boxPlot.Box.ShowConnectBetween50)
+            Case GetCheckBoxNC1().Name
+                PlotRenderer3.ToggleControlAndFlag(GetCheckBoxNC1(), GetSplitButton3(), GetButtonNC8(), _boxPlot.Box.Side(1).ShowConnectBetween)
+            Case CheckBoxControl34.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxControl34, GetSplitButtonControl30(), GetButtonControl32(), _boxPlot.Box.ShowConnectBetweenMeans)
+            Case GetCheckBoxNC3().Name
+                PlotRenderer3.ToggleControlAndFlag(GetCheckBoxNC3(), ButtonNC4, _boxPlot.Box.Side(0).ShowConnectWithin)
+            Case GetCheckBoxNC2().Name
+                PlotRenderer3.ToggleControlAndFlag(GetCheckBoxNC2(), ButtonNC2, _boxPlot.Box.ShowConnectWithin50)
+            Case GetCheckBoxNC9().Name
+                PlotRenderer3.ToggleControlAndFlag(GetCheckBoxNC9(), ButtonNC9, _boxPlot.Box.Side(1).ShowConnectWithin)
+            Case CheckBoxControl26.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxControl26, GetButtonControl28(), _boxPlot.Box.ShowConnectWithinMeans)
+            Case CheckBoxNC4.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNC4, ButtonNC5, _boxPlot.Box.Side(0).ShowBoxExtensions)
+            Case CheckBoxNC5.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNC5, ButtonNC6, _boxPlot.Box.Side(1).ShowBoxExtensions)
+            Case GetCheckBoxNC6().Name
+                PlotRenderer3.ToggleControlAndFlag(GetCheckBoxNC6(), ButtonNC7, _boxPlot.Box.ShowMedianExtension)
+            Case CheckBoxControl36.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxControl36, GetButtonOrange01(), _boxPlot.Box.ShowBoxPlot)
+            Case CheckBoxSlot5.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxSlot5, ButtonSlot5, _boxPlot.PTile.OutLine.Active)
+            Case CheckBoxSlot6.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxSlot6, ShowButton, _boxPlot.PTile.ShowPercentilePlot)
+            Case CheckBoxControl3.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxControl3, PanelControl11, _boxPlot.ErrBar.ShowRawSymbol)
+            Case CheckBoxControl4.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxControl4, GetSpinBoxControl1(), LabelControl7, _boxPlot.ErrBar.JitterRawData)
+            Case CheckBox32.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox32, GetButtonOrange3(), _boxPlot.ErrBar.ShowErrorBar)
+            Case CheckBoxControl54.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxControl54, Button, _boxPlot.ErrBar.ShowSymbol)
+            Case CheckBox14.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox14, ButtonControl52, _boxPlot.ErrBar.ShowFill)
+            Case CheckBox23.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox23, ButtonControl53, _boxPlot.ErrBar.ShowBorder)
+            Case CheckBoxControl41.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxControl41, PanelControl422, _boxPlot.ErrBar.ShowLine)
+            Case CheckBoxControl45.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxControl45, PanelControl16, _boxPlot.ErrBar.ShowCrossBar)
+            Case checkBox2.Name
+                PlotRenderer3.ToggleControlAndFlag(checkBox2, Panel13, _boxPlot.Legend.Label.Active)
+            Case CheckBox17.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox17, panel2, _boxPlot.Legend.Label2.Active)
+            Case CheckBox052.Name
+                PlotRenderer3.SetFlagFromCheckBox(CheckBox052, _boxPlot.Legend.Active)
+            Case ShowOutliersBox.Name
+                PlotRenderer3.ToggleControlAndFlag(ShowOutliersBox, ExportSplitButton, _boxPlot.Legend.ShowFrame)
+            Case LogScaleBox.Name
+                PlotRenderer3.ToggleControlAndFlag(LogScaleBox, ChartPanel, _boxPlot.Legend.ShowFill)
+            Case CheckBoxSlot100.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxSlot100, PanelSlot102, panel32, _boxPlot.Legend.ShowGroups)
+            Case CheckBox33.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox33, PanelControl382, _boxPlot.LegendBP.Active)
+            Case CheckBoxSlot54.Name
+                PlotRenderer3.SetFlagFromCheckBox(CheckBoxSlot54, _boxPlot.Legend.GroupLabels(1).NewColumn)
+            Case CheckBoxNC68.Name
+                PlotRenderer3.SetFlagFromCheckBox(CheckBoxNC68, _boxPlot.Legend.TextLabels(1).NewColumn)
+            Case CheckBox22.Name
+                PlotRenderer3.SetFlagFromCheckBox(CheckBox22, _boxPlot.Legend.ValueLabels2(1).NewColumn)
+            Case CheckBox40.Name
+                PlotRenderer3.SetFlagFromCheckBox(CheckBox40, _boxPlot.Legend.SymbolLabels(1).NewColumn)
+            Case CheckBoxSlot53.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxSlot53, GetSpinBoxSlot44(), _boxPlot.Legend.GroupLabels(1).ShowVertSpace)
+            Case CheckBoxNC66.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNC66, GetSpinBoxNC64(), _boxPlot.Legend.TextLabels(1).ShowVertSpace)
+            Case CheckBox21.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox21, GetSpinBox11(), _boxPlot.Legend.ValueLabels2(1).ShowVertSpace)
+            Case CheckBox39.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox39, GetSpinBox31(), _boxPlot.Legend.SymbolLabels(1).ShowVertSpace)
+            Case CheckBoxSlot52.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxSlot52, PanelSlot48, _boxPlot.Legend.GroupLabels(1).CustomTitle)
+            Case CheckBoxNC63.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNC63, PanelNC54, _boxPlot.Legend.TextLabels(1).CustomTitle)
+            Case CheckBox20.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox20, Panel162, _boxPlot.Legend.ValueLabels2(1).CustomTitle)
+            Case CheckBox38.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox38, Panel34, _boxPlot.Legend.SymbolLabels(1).CustomTitle)
+            Case CheckBox07.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox07, ButtonSlot46, _boxPlot.Legend.GroupLabels(1).CustomFont)
+            Case CheckBox05.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox05, GetTextBoxSlot47(), _boxPlot.Legend.GroupLabels(1).CustomLabel)
+            Case CheckBox062.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox062, ButtonSlot45, _boxPlot.Legend.GroupLabels(1).CustomLayout)
+            Case CheckBox04.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox04, Panel012, _boxPlot.Legend.GroupLabels(1).CustomSize)
+            Case CheckBoxControl56.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxControl56, PanelControl44, _boxPlot.LegendBP.Lab(1).ShowByGroups)
+            Case checkBox5.Name
+                PlotRenderer3.ToggleControlAndFlag(checkBox5, GetTextBox1(), _boxPlot.LegendBP.Lab(1).CustomLabel)
+            Case CheckBoxControl84.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxControl84, ButtonControl80, _boxPlot.LegendBP.Lab(1).CustomFont)
+            Case CheckBoxControl82.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxControl82, ButtonControl78, _boxPlot.LegendBP.Lab(1).CustomLayout)
+            Case CheckBox16.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox16, Panel110, _boxPlot.LegendBP.Lab(1).CustomSize)
+            Case CheckBoxControl76.Name
+                PlotRenderer3.SetFlagFromCheckBox(CheckBoxControl76, _boxPlot.LegendBP.Lab(1).NewColumn)
+            Case CheckBoxControl74.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxControl74, SpinBoxControl72, _boxPlot.LegendBP.Lab(1).ShowVertSpace)
+            Case CheckBoxControl70.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxControl70, PanelControl62, _boxPlot.LegendBP.Lab(1).CustomTitle)
+            Case CheckBoxNC88.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNC88, ButtonNC76, _boxPlot.Legend.TextLabels(1).CustomFont)
+            Case CheckBoxNC86.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNC86, ButtonNC74, _boxPlot.Legend.TextLabels(1).CustomLayout)
+            Case CheckBoxNC84.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNC84, GetSpinBoxNC72(), _boxPlot.Legend.TextLabels(1).CustomWidth)
+            Case CheckBoxNC82.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNC82, GetSpinBoxNC70(), _boxPlot.Legend.TextLabels(1).CustomLength)
+            Case CheckBox28.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox28, Button152, _boxPlot.Legend.ValueLabels2(1).CustomFont)
+            Case CheckBox27.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox27, Button142, _boxPlot.Legend.ValueLabels2(1).CustomLayout)
+            Case CheckBox262.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox262, GetSpinBox13(), _boxPlot.Legend.ValueLabels2(1).CustomWidth)
+            Case CheckBox25.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox25, GetSpinBox122(), _boxPlot.Legend.ValueLabels2(1).CustomLength)
+            Case CheckBox48.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox48, Button332, _boxPlot.Legend.SymbolLabels(1).CustomFont)
+            Case CheckBox47.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox47, Button32, _boxPlot.Legend.SymbolLabels(1).CustomLayout)
+            Case CheckBox44.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox44, Panel41, _boxPlot.Legend.SymbolLabels(1).CustomSize)
+            Case CheckBox133.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox133, SplitButton6, _boxPlot.Axis(0).GridMajor.Active)
+            Case CheckBox152.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox152, SplitButton5, _boxPlot.Axis(0).GridMinor.Active)
+            Case CheckBox142.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox142, panelNC14, _boxPlot.GridLine1(1).Active)
+            Case CheckBox12.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox12, PanelNC13, _boxPlot.GridLine2(1).Active)
+            Case CheckBox102.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox102, SplitButton9, _boxPlot.Axis(3).GridMajor.Active)
+            Case CheckBoxNC24.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNC24, SplitButton26, _boxPlot.Axis(3).GridMinor.Active)
+            Case CheckBox113.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox113, PanelNC12, _boxPlot.GridLine1(0).Active)
+            Case CheckBox162.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox162, PanelNC152, _boxPlot.GridLine2(0).Active)
+        End Select
+        RunBackgroundUpdate()
+    End Sub
+
+    ''' <summary>
     ''' A Value of 0 clears the check and disables the dependent control. Any nonzero Value, for
     ''' example 1, -1 or 2, checks it and enables the control.
     ''' </summary>
