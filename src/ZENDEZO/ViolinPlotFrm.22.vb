@@ -109,6 +109,278 @@ Partial Public NotInheritable Class ViolinPlotFrm
         PlotRenderer3.UpdateSplitButtonImage(1, 0, SplitBtn, FillRecord)
     End Sub
 
+    ''' <summary>
+    ''' Shared CheckedChanged handler for the boxes that the SetCheck procedures wire up. Each case
+    ''' writes the box back into the _violinPlot setting it was loaded from and sets its control the
+    ''' same way the loading procedure does; every change ends with a redraw.
+    ''' </summary>
+    Private Sub HandleCheckChanged(ByVal sender As Object, ByVal e As EventArgs)
+        If Not _isReady Then Exit Sub
+        Select Case CType(sender, CheckBox).Name
+            Case CheckBoxControl42.Name
+                PlotRenderer3.SetFlagFromCheckBox(CheckBoxControl42, _violinPlot.Box.NumSections)
+            Case CheckBoxNc6B.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNc6B, NcPanel14, _violinPlot.Labs.Title1(2).Active)
+            Case CheckBoxNc7B.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNc7B, NcPanel13, _violinPlot.Labs.Title2(2).Active)
+            Case CheckBoxNc9B.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNc9B, NcPanel12, _violinPlot.Labs.Title1(3).Active)
+            Case CheckBoxNc8B.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNc8B, NcPanel11, _violinPlot.Labs.Title2(3).Active)
+            Case CheckBoxNCSlot44.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNCSlot44, NcPanel10, _violinPlot.Labs.Title1(0).Active)
+            Case CheckBoxNCSlot45.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNCSlot45, NcPanel09, _violinPlot.Labs.Title2(0).Active)
+            Case CheckBoxNCSlot36.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNCSlot36, NcPanel16, _violinPlot.Labs.Title1(1).Active)
+            Case CheckBoxNCSlot37.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNCSlot37, NcPanel15, _violinPlot.Labs.Title2(1).Active)
+            Case ShowMarkersCheck.Name
+                PlotRenderer3.ToggleControlAndFlag(ShowMarkersCheck, ButtonNC5, _violinPlot.Box.Side(0).ShowBoxFill)
+            Case CheckBoxNC5.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNC5, ButtonNC8, _violinPlot.Box.Side(1).ShowBoxFill)
+            Case ShowLabelsCheck.Name
+                PlotRenderer3.ToggleControlAndFlag(ShowLabelsCheck, ButtonNC4, _violinPlot.Box.Side(0).ShowBoxBorder)
+            Case CheckBoxNC9.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNC9, ButtonNC12, _violinPlot.Box.Side(1).ShowBoxBorder)
+            Case CheckBoxNC7.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNC7, PanelNC2, _violinPlot.Box.Side(0).ShowWhisker)
+            Case CheckBoxNC6.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNC6, PanelNC3, _violinPlot.Box.Side(1).ShowWhisker)
+            Case CheckBoxNC8.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNC8, PanelNC4, _violinPlot.Box.Side(0).ShowCrossbar)
+            Case CheckBoxNC1.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNC1, PanelNC5, _violinPlot.Box.Side(1).ShowCrossbar)
+            Case CheckBoxNC2.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNC2, NcPanel21, _violinPlot.Box.ShowMedianLine)
+            Case CheckBoxNC4.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNC4, ButtonNC6, _violinPlot.Box.ShowMedianSymbol)
+            Case CheckBox92.Name
+                PlotRenderer3.SetFlagFromCheckBox(CheckBox92, _violinPlot.Box.ShowDotPlot)
+            Case CheckBox1.Name
+                PlotRenderer3.SetFlagFromCheckBox(CheckBox1, _violinPlot.Box.Jitter)
+            Case ShowAxesCheck.Name
+                PlotRenderer3.ToggleControlAndFlag(ShowAxesCheck, ButtonNC2, _violinPlot.Box.Side(0).ShowMildOutliers)
+            Case CheckBoxNC10.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNC10, ButtonNC13, _violinPlot.Box.Side(1).ShowMildOutliers)
+            Case ShowGridCheck.Name
+                PlotRenderer3.ToggleControlAndFlag(ShowGridCheck, ButtonNC1, _violinPlot.Box.Side(0).ShowSevereOutliers)
+            Case CheckBoxNC11.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNC11, ButtonNC14, _violinPlot.Box.Side(1).ShowSevereOutliers)
+            Case CheckBoxNC12.Name
+                PlotRenderer3.SetFlagFromCheckBox(CheckBoxNC12, _violinPlot.Box.Notched)
+            Case CheckBox17.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox17, Panel13, _violinPlot.DataLabel.Active)
+            Case CheckDensityFill.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckDensityFill, BtnDensityFill, _violinPlot.Density.ShowFill)
+            Case CheckDensityBorder.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckDensityBorder, BtnDensityBorder, _violinPlot.Density.ShowBorder)
+            Case CheckBox11.Name
+                PlotRenderer3.SetFlagFromCheckBox(CheckBox11, _violinPlot.HP.Active)
+            Case CheckBox27.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox27, HelpButton, _violinPlot.HP.Histo.ActiveFill)
+            Case CheckBox43.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox43, HeaderPanel, _violinPlot.HP.Histo.ActiveLine)
+            Case CheckBox16.Name
+                PlotRenderer3.SetFlagFromCheckBox(CheckBox16, _violinPlot.HP.InteriorLines)
+            Case CheckBoxNc19.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNc19, PanelNc3B, _violinPlot.Axis(0).Label.Active)
+            Case CheckBoxNc18.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNc18, PanelNCSlot23, _violinPlot.Axis(1).Label.Active)
+            Case CheckBoxNc24.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNc24, PanelNCSlot9, _violinPlot.Axis(2).Label.Active)
+            Case CheckBoxNc17.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNc17, PanelNCSlot19, _violinPlot.Axis(3).Label.Active)
+            Case CheckBoxNc21.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNc21, PanelNc4B, _violinPlot.Axis(0).Line.Active)
+            Case CheckBoxNc20.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNc20, PanelNCSlot27, _violinPlot.Axis(1).Line.Active)
+            Case CheckBoxNc23.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNc23, NcPanel18, _violinPlot.Axis(2).Line.Active)
+            Case CheckBoxNc22.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNc22, NcPanel17, _violinPlot.Axis(3).Line.Active)
+            Case CheckBox24.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox24, Panel16, _violinPlot.Axis(0).Ref.Active)
+            Case CheckBox4.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox4, Panel24, _violinPlot.Axis(1).Ref.Active)
+            Case CheckBox84.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox84, Panel702, _violinPlot.Axis(2).Ref.Active)
+            Case CheckBox66.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox66, Panel78, _violinPlot.Axis(3).Ref.Active)
+            Case CheckBox63.Name
+                PlotRenderer3.SetFlagFromCheckBox(CheckBox63, _violinPlot.ReverseGroupAxisOrder)
+            Case CheckBox3.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox3, Button102, _violinPlot.Axis(0).TickMajor.Active)
+            Case CheckBox12.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox12, Button104, _violinPlot.Axis(1).TickMajor.Active)
+            Case CheckBox98.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox98, Button88, _violinPlot.Axis(0).TickMinor.Active)
+            Case CheckBox96.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox96, Button90, _violinPlot.Axis(1).TickMinor.Active)
+            Case CheckBox68.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox68, Button62, _violinPlot.Axis(2).TickMajor.Active)
+            Case CheckBox76.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox76, Button60, _violinPlot.Axis(3).TickMajor.Active)
+            Case CheckBoxControl1.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxControl1, PdBackgroundFrameButton, _violinPlot.PD.ShowBackgroundFrame)
+            Case CheckBoxControl2.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxControl2, PanelControl6, _violinPlot.PD.ShowBackgroundFill)
+            Case CheckBoxControl3.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxControl3, PanelControl5, _violinPlot.PD.ShowInteriorFill)
+            Case CheckBox14.Name
+                PlotRenderer3.SetFlagFromCheckBox(CheckBox14, _violinPlot.OverlayAddedPlots)
+            Case CheckBox52.Name
+                PlotRenderer3.SetFlagFromCheckBox(CheckBox52, _violinPlot.OverlaySubgroups)
+            Case CheckBox74.Name
+                PlotRenderer3.SetFlagFromCheckBox(CheckBox74, _violinPlot.ReverseSubGroupOrder)
+            Case CheckBox86.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox86, FirstBoxSideConnectButton, Button33, _violinPlot.Box.Side(0).ShowConnectBetween)
+            Case CheckBox72.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox72, BoxConnectBetween50Button, Button112, _violinPlot.Box.ShowConnectBetween50)
+            Case CheckBox13.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox13, SecondBoxSideConnectButton, Button84, _violinPlot.Box.Side(1).ShowConnectBetween)
+            Case CheckBox32.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox32, BoxConnectBetweenMeansButton, Button25, _violinPlot.Box.ShowConnectBetweenMeans)
+            Case CheckBox33.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox33, Button44, _violinPlot.Box.Side(0).ShowConnectWithin)
+            Case CheckBox22.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox22, Button2, _violinPlot.Box.ShowConnectWithin50)
+            Case CheckBox9.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox9, Button92, _violinPlot.Box.Side(1).ShowConnectWithin)
+            Case CheckBox23.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox23, Button110, _violinPlot.Box.ShowConnectWithinMeans)
+            Case CheckBox46.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox46, Button53, _violinPlot.Box.Side(0).ShowBoxExtensions)
+            Case CheckBox53.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox53, Button6, _violinPlot.Box.Side(1).ShowBoxExtensions)
+            Case CheckBox62.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox62, Button72, _violinPlot.Box.ShowMedianExtension)
+            Case CheckBox83.Name
+                PlotRenderer3.SetFlagFromCheckBox(CheckBox83, _violinPlot.Box.ShowBoxPlot)
+            Case CheckBox2.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox2, Button32, _violinPlot.PTile.OutLine.Active)
+            Case CheckBox122.Name
+                PlotRenderer3.SetFlagFromCheckBox(CheckBox122, _violinPlot.PTile.ShowPercentilePlot)
+            Case CheckBox35.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox35, Panel23, _violinPlot.ErrBar.ShowRawSymbol)
+            Case CheckBox44.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox44, SpinBox15, Label25, _violinPlot.ErrBar.JitterRawData)
+            Case CheckBox103.Name
+                PlotRenderer3.SetFlagFromCheckBox(CheckBox103, _violinPlot.ErrBar.ShowErrorBar)
+            Case CheckBoxControl35.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxControl35, ButtonControl36, _violinPlot.ErrBar.ShowSymbol)
+            Case CheckBoxControl37.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxControl37, ButtonControl33, _violinPlot.ErrBar.ShowFill)
+            Case CheckBoxControl38.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxControl38, ButtonControl34, _violinPlot.ErrBar.ShowBorder)
+            Case CheckBoxControl22.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxControl22, PanelControl23, _violinPlot.ErrBar.ShowLine)
+            Case CheckBoxControl26.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxControl26, Panel11, _violinPlot.ErrBar.ShowCrossBar)
+            Case CheckBox02.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox02, Panel01, _violinPlot.Legend.Label.Active)
+            Case CheckBox012.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox012, Panel02, _violinPlot.Legend.Label2.Active)
+            Case CheckBoxNc5B.Name
+                PlotRenderer3.SetFlagFromCheckBox(CheckBoxNc5B, _violinPlot.Legend.Active)
+            Case ShowGridCheckBox2.Name
+                PlotRenderer3.ToggleControlAndFlag(ShowGridCheckBox2, LegendFrameButton, _violinPlot.Legend.ShowFrame)
+            Case ShowLegendCheckBox.Name
+                PlotRenderer3.ToggleControlAndFlag(ShowLegendCheckBox, PlotPanel, _violinPlot.Legend.ShowFill)
+            Case CheckBox51.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox51, Panel522, Panel03, _violinPlot.Legend.ShowGroups)
+            Case ShowDensityCheckBox.Name
+                PlotRenderer3.ToggleControlAndFlag(ShowDensityCheckBox, Panel122, _violinPlot.LegendBP.Active)
+            Case CheckBox7.Name
+                PlotRenderer3.SetFlagFromCheckBox(CheckBox7, _violinPlot.Legend.GroupLabels(1).NewColumn)
+            Case CheckBoxSlot33.Name
+                PlotRenderer3.SetFlagFromCheckBox(CheckBoxSlot33, _violinPlot.Legend.TextLabels(1).NewColumn)
+            Case CheckBox022.Name
+                PlotRenderer3.SetFlagFromCheckBox(CheckBox022, _violinPlot.Legend.ValueLabels2(1).NewColumn)
+            Case CheckBox09.Name
+                PlotRenderer3.SetFlagFromCheckBox(CheckBox09, _violinPlot.Legend.SymbolLabels(1).NewColumn)
+            Case CheckBox6.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox6, SpinBox1, _violinPlot.Legend.GroupLabels(1).ShowVertSpace)
+            Case CheckBoxSlot32.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxSlot32, SpinBoxSlot31, _violinPlot.Legend.TextLabels(1).ShowVertSpace)
+            Case CheckBox01.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox01, SpinBox38, _violinPlot.Legend.ValueLabels2(1).ShowVertSpace)
+            Case CheckBox08.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox08, SpinBox01, _violinPlot.Legend.SymbolLabels(1).ShowVertSpace)
+            Case CheckBox54.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox54, Panel52, _violinPlot.Legend.GroupLabels(1).CustomTitle)
+            Case CheckBoxSlot30.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxSlot30, PanelSlot26, _violinPlot.Legend.TextLabels(1).CustomTitle)
+            Case CheckBox124.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox124, Panel85, _violinPlot.Legend.ValueLabels2(1).CustomTitle)
+            Case CheckBox07.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox07, Panel032, _violinPlot.Legend.SymbolLabels(1).CustomTitle)
+            Case CheckBox113.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox113, Button162, _violinPlot.Legend.GroupLabels(1).CustomFont)
+            Case CheckBox93.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox93, TextBox1, _violinPlot.Legend.GroupLabels(1).CustomLabel)
+            Case CheckBox10.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox10, Button15, _violinPlot.Legend.GroupLabels(1).CustomLayout)
+            Case CheckBox8.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox8, Panel62, _violinPlot.Legend.GroupLabels(1).CustomSize)
+            Case ShowOutliersCheckBox.Name
+                PlotRenderer3.ToggleControlAndFlag(ShowOutliersCheckBox, ChartPanel, _violinPlot.LegendBP.Lab(1).ShowByGroups)
+            Case UseLogScaleCheckBox.Name
+                PlotRenderer3.ToggleControlAndFlag(UseLogScaleCheckBox, SearchTextBox, _violinPlot.LegendBP.Lab(1).CustomLabel)
+            Case NormalizeCheckBox.Name
+                PlotRenderer3.ToggleControlAndFlag(NormalizeCheckBox, ExportButton, _violinPlot.LegendBP.Lab(1).CustomFont)
+            Case ShowBoxesCheckBox.Name
+                PlotRenderer3.ToggleControlAndFlag(ShowBoxesCheckBox, BrowseButton, _violinPlot.LegendBP.Lab(1).CustomLayout)
+            Case ShowJitterCheckBox.Name
+                PlotRenderer3.ToggleControlAndFlag(ShowJitterCheckBox, LegendPanel, _violinPlot.LegendBP.Lab(1).CustomSize)
+            Case ShowLegendCheckBox2.Name
+                PlotRenderer3.SetFlagFromCheckBox(ShowLegendCheckBox2, _violinPlot.LegendBP.Lab(1).NewColumn)
+            Case ShowGridCheckBox.Name
+                PlotRenderer3.ToggleControlAndFlag(ShowGridCheckBox, BinCountSpinBox, _violinPlot.LegendBP.Lab(1).ShowVertSpace)
+            Case ShowMeanCheckBox.Name
+                PlotRenderer3.ToggleControlAndFlag(ShowMeanCheckBox, FooterPanel, _violinPlot.LegendBP.Lab(1).CustomTitle)
+            Case CheckBoxSlot43.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxSlot43, ButtonSlot37, _violinPlot.Legend.TextLabels(1).CustomFont)
+            Case CheckBoxSlot42.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxSlot42, ButtonSlot36, _violinPlot.Legend.TextLabels(1).CustomLayout)
+            Case CheckBoxSlot41.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxSlot41, SpinBoxSlot35, _violinPlot.Legend.TextLabels(1).CustomWidth)
+            Case CheckBoxSlot40.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxSlot40, SpinBoxSlot34, _violinPlot.Legend.TextLabels(1).CustomLength)
+            Case CheckBox06.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox06, Button202, _violinPlot.Legend.ValueLabels2(1).CustomFont)
+            Case CheckBox05.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox05, Button19, _violinPlot.Legend.ValueLabels2(1).CustomLayout)
+            Case CheckBox04.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox04, SpinBox5, _violinPlot.Legend.ValueLabels2(1).CustomWidth)
+            Case CheckBox03.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox03, SpinBox45, _violinPlot.Legend.ValueLabels2(1).CustomLength)
+            Case CheckBox123.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox123, Button022, _violinPlot.Legend.SymbolLabels(1).CustomFont)
+            Case CheckBox112.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox112, Button01, _violinPlot.Legend.SymbolLabels(1).CustomLayout)
+            Case CheckBox102.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBox102, Panel04, _violinPlot.Legend.SymbolLabels(1).CustomSize)
+            Case CheckBoxNc13.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNc13, FirstAxisGridMajorButton, _violinPlot.Axis(0).GridMajor.Active)
+            Case CheckBoxNc15.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNc15, FirstAxisGridMinorButton, _violinPlot.Axis(0).GridMinor.Active)
+            Case CheckBoxNc14.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNc14, NcPanel22, _violinPlot.GridLine1(1).Active)
+            Case CheckBoxNc12B.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNc12B, NcPanel21, _violinPlot.GridLine2(1).Active)
+            Case CheckBoxNc10B.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNc10B, FourthAxisGridMajorButton, _violinPlot.Axis(3).GridMajor.Active)
+            Case CheckBoxSlot11.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxSlot11, FourthAxisGridMinorButton, _violinPlot.Axis(3).GridMinor.Active)
+            Case CheckBoxNc11B.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNc11B, NcPanel20, _violinPlot.GridLine1(0).Active)
+            Case CheckBoxNc16.Name
+                PlotRenderer3.ToggleControlAndFlag(CheckBoxNc16, NcPanel23, _violinPlot.GridLine2(0).Active)
+        End Select
+        RunPlotWorker()
+    End Sub
+
     Private Sub SetCheckEnabled(ByRef Check As CheckBox, ByRef Control As Control, ByRef Variable As Integer)
         '************************************************************************************************************
         'This subroutine loads the Checkbox with a value and enables
