@@ -24,28 +24,28 @@ Partial Public NotInheritable Class ViolinPlotFrm
         If LagNum2 > _violinPlot.Legend.NumSLab Or LagNum2 <= 0 Then Exit Sub
         With _violinPlot.Legend.SymbolLabels(LagNum2)
             If Checked = False Then
-                .Show = ShowIt.No
+                .Show = Enums._YesNo.No
                 Panel022.Enabled = False
             Else
-                .Show = ShowIt.Yes
+                .Show = Enums._YesNo.Yes
                 Panel022.Enabled = True
             End If
-            If .CustomFont = CustomQuantity.No Then
+            If .CustomFont = Enums._YesNo.No Then
                 CheckBox123.Checked = False
             Else
                 CheckBox123.Checked = True
             End If
-            If .CustomLayout = CustomQuantity.No Then
+            If .CustomLayout = Enums._YesNo.No Then
                 CheckBox112.Checked = False
             Else
                 CheckBox112.Checked = True
             End If
-            If .CustomTitle = CustomQuantity.No Then
+            If .CustomTitle = Enums._YesNo.No Then
                 CheckBox07.Checked = False
             Else
                 CheckBox07.Checked = True
             End If
-            If .CustomSize = CustomQuantity.No Then
+            If .CustomSize = Enums._YesNo.No Then
                 CheckBox102.Checked = False
             Else
                 CheckBox102.Checked = True
@@ -60,12 +60,12 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 .SymbolSize = 100
                 GetSpinBox02().Value = .SymbolSize
             End If
-            If .NewColumn = ShowIt.No Then
+            If .NewColumn = Enums._YesNo.No Then
                 CheckBox09.Checked = False
             Else
                 CheckBox09.Checked = True
             End If
-            If .ShowVertSpace = ShowIt.No Then
+            If .ShowVertSpace = Enums._YesNo.No Then
                 CheckBox08.Checked = False
             Else
                 CheckBox08.Checked = True
@@ -83,7 +83,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
         ' The list is zero-based and Ref is read from position 1, hence the +1.
         Dim LagNum As Integer = GetCheckedList03().SelectedIndex + 1
         With _violinPlot.ExtraSymbols.Ref(LagNum)
-            If .Active = ShowIt.No Then
+            If .Active = Enums._YesNo.No Then
                 Panel40.Enabled = False
             Else
                 Panel40.Enabled = True
