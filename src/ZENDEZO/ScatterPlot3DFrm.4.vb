@@ -88,7 +88,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 
         StyleMapper.AttachHoverHandlers(Me, StyleMapper.ControlPosition.Primary)
         ImageFactory.ApplyFormStyle(Me, True)
-        InitializeControls()
+        EventLinks()
 
         Me.BackColor = GlobalSettings.DefaultBorder.FormBackColor
         ImageFactory.SetFormSize(Me, 1100, 790, 618, 790, GetMainSplitContainer().SplitterDistance, CStr(ImageFactory.ScaleValue(450)))
