@@ -73,12 +73,12 @@ Partial Public NotInheritable Class ViolinPlotFrm
         Dim SB As RenlevoControls.SplitButton = DirectCast(sender, RenlevoControls.SplitButton)
         ChartLineNumber = SB.SelectedIndex + 1
         Dim cn As String = SB.Name
-        RefreshPlot()
+        RunPlotWorker()
     End Sub
     Private Sub OnSplitButtonDropDown(ByVal sender As Object, ByVal e As EventArgs)
         Dim SB As RenlevoControls.SplitButton = DirectCast(sender, RenlevoControls.SplitButton)
         Dim cn As String = SB.Name
-        RefreshPlot()
+        RunPlotWorker()
     End Sub
     Private Sub OnSplitButtonReset(ByVal sender As Object, ByVal e As EventArgs)
         Dim SB As RenlevoControls.SplitButton = DirectCast(sender, RenlevoControls.SplitButton)
@@ -148,7 +148,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
             PlotRenderer3.DrawLinePreview(ChartLineNumber, LineButton, _violinPlot.Line(LabelListBox.SelectedIndex + 1).Line)
         End If
         ' The plot is redrawn after every selection, even when the sender matches no branch.
-        RefreshPlot()
+        RunPlotWorker()
     End Sub
 #End Region
 End Class
