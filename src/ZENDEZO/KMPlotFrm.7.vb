@@ -48,7 +48,7 @@ Partial Public NotInheritable Class KMPlotFrm
                     PlotRenderer3.ToggleControlAndFlag(ckCLLine1, btCLLine1, Plot.PlotLines(1).CLLine.Active)
                     ' Only this case and the PlotLine2 and CLLine2 cases also call HideControls.
                     ' The other plot-line boxes leave control visibility unchanged.
-                    HideControls()
+                    UpdateControlVisibility()
 
                 Case ckCLLine1Style.Name
                     PlotRenderer3.ToggleControlAndFlag(ckCLLine1Style, sbCLLine1Style, Plot.PlotLines(1).CLLine.Active)
@@ -61,14 +61,14 @@ Partial Public NotInheritable Class KMPlotFrm
 
                 Case ckPlotLine2.Name
                     PlotRenderer3.ToggleControlAndFlag(ckPlotLine2, btPlotLine2, Plot.PlotLines(2).PlotLine.Active)
-                    HideControls()
+                    UpdateControlVisibility()
 
                 Case ckPlotShade2.Name
                     PlotRenderer3.ToggleControlAndFlag(ckPlotShade2, btPlotShade2, cbPlotShade2, Plot.PlotLines(2).PlotLineShade.Active)
 
                 Case ckCLLine2.Name
                     PlotRenderer3.ToggleControlAndFlag(ckCLLine2, btCLLine2, Plot.PlotLines(2).CLLine.Active)
-                    HideControls()
+                    UpdateControlVisibility()
 
                 Case ckCLShade2.Name
                     PlotRenderer3.ToggleControlAndFlag(ckCLShade2, btCLShade2, Plot.PlotLines(2).CLShade.Active)
@@ -278,7 +278,7 @@ Partial Public NotInheritable Class KMPlotFrm
                     PlotRenderer3.SetFlagFromCheckBox(ckAtRiskGroupHeading, Plot.AtRiskTable.ShowGroupHeading)
                     ' Changing whether the group heading is shown also calls UpdateAtRiskControls.
                     ' The other at-risk cases do not.
-                    UpdateAtRiskControls()
+                    UpdateAtRiskTableControls()
 
                 Case ckAtRiskPrefix.Name
                     PlotRenderer3.ToggleControlAndFlag(ckAtRiskPrefix, cbAtRiskPrefix, Plot.AtRiskTable.ShowPrefix)
