@@ -243,19 +243,19 @@ Partial Public NotInheritable Class KMPlotFrm
                     ' All four grid lines are passed again, not only the one that changed,
                     ' together with the current extra-line count, values and end flag. The same
                     ' call is repeated in each grid-line case.
-                    SetExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), Plot.GridLine2(0), Plot.GridLine1(1), Plot.GridLine2(1))
+                    PlotFormFactory.BuildExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), Plot.GridLine2(0), Plot.GridLine1(1), Plot.GridLine2(1))
 
                 Case ckGridLine2B.Name
                     PlotRenderer3.ToggleControlAndFlag(ckGridLine2B, pnGridLine2B, Plot.GridLine2(1).Active)
-                    SetExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), Plot.GridLine2(0), Plot.GridLine1(1), Plot.GridLine2(1))
+                    PlotFormFactory.BuildExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), Plot.GridLine2(0), Plot.GridLine1(1), Plot.GridLine2(1))
 
                 Case ckGridLine1A.Name
                     PlotRenderer3.ToggleControlAndFlag(ckGridLine1A, pnGridLine1A, Plot.GridLine1(0).Active)
-                    SetExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), Plot.GridLine2(0), Plot.GridLine1(1), Plot.GridLine2(1))
+                    PlotFormFactory.BuildExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), Plot.GridLine2(0), Plot.GridLine1(1), Plot.GridLine2(1))
 
                 Case ckGridLine2A.Name
                     PlotRenderer3.ToggleControlAndFlag(ckGridLine2A, pnGridLine2A, Plot.GridLine2(0).Active)
-                    SetExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), Plot.GridLine2(0), Plot.GridLine1(1), Plot.GridLine2(1))
+                    PlotFormFactory.BuildExtraLines(Plot.NumExtraLines, Plot.ExtraLines, Plot.ExtraLineAddEnds, Plot.GridLine1(0), Plot.GridLine2(0), Plot.GridLine1(1), Plot.GridLine2(1))
 
                 Case ckAtRiskTable.Name
                     ' No dependent control is passed, so only the setting changes. ckLegend and
