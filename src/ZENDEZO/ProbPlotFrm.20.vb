@@ -335,7 +335,7 @@ Partial Public NotInheritable Class ProbPlotFrm
         GetPanel8().Enabled = False
 
 
-        If _probPlot.RegLine.Active <> ActiveType.No Then
+        If _probPlot.RegLine.Active <> Enums._YesNo.No Then
             ComboInd = ComboInd + 1
             ' _groupIndexMap is 1-based: slot k holds the line code (1 regression, 2 residual, 3
             ' confidence, 4 connecting) of list row k-1. It needs at least five slots.
@@ -347,7 +347,7 @@ Partial Public NotInheritable Class ProbPlotFrm
             End If
             NewNumber1 = GetCheckedListBox1().Items.Add(StringTable.ReadString(13675), NewLine)
         End If
-        If _probPlot.ResidLine.Active <> ActiveType.No Then
+        If _probPlot.ResidLine.Active <> Enums._YesNo.No Then
             ComboInd = ComboInd + 1
             _groupIndexMap(ComboInd) = 2
             If _probPlot.Legend.TextLabels(_groupIndexMap(ComboInd)).Show = False Then
@@ -357,7 +357,7 @@ Partial Public NotInheritable Class ProbPlotFrm
             End If
             NewNumber1 = GetCheckedListBox1().Items.Add(StringTable.ReadString(14010), NewLine)
         End If
-        If _probPlot.ConfLineIndicator.Active <> ActiveType.No Then
+        If _probPlot.ConfLineIndicator.Active <> Enums._YesNo.No Then
             ComboInd = ComboInd + 1
             _groupIndexMap(ComboInd) = 3
             If _probPlot.Legend.TextLabels(_groupIndexMap(ComboInd)).Show = False Then
@@ -369,7 +369,7 @@ Partial Public NotInheritable Class ProbPlotFrm
             NewNumber1 = GetCheckedListBox1().Items.Add(
                 StringTable.ReadString(320286), NewLine)
         End If
-        If _probPlot.ConnLine.Active <> ActiveType.No Then
+        If _probPlot.ConnLine.Active <> Enums._YesNo.No Then
             ComboInd = ComboInd + 1
             _groupIndexMap(ComboInd) = 4
             If _probPlot.Legend.TextLabels(_groupIndexMap(ComboInd)).Show = False Then
