@@ -384,6 +384,45 @@ Partial Module AutoReportModule
         Kind10 = 10
         Kind11 = 11
         Kind12 = 12
+        Middle = 13
+        Last = 14
+        First = 15
+        KeepWithNext = 16
+        Final = 17
+        Summary = 18
+        Secondary = 19
+        MiddlePart = 20
+        LastPart = 21
+        KeepWithPrevious = 22
+        FirstPart = 23
+        Continued = 24
+        Wide = 25
+        Table = 26
+        SummaryTable = 27
+        Standard = 28
+        Primary = 29
+        Parameters = 30
+        Normal = 31
+        MiddleBlock = 32
+        MatrixTable = 33
+        Listing = 34
+        LastBlock = 35
+        KeepStart = 36
+        KeepEnd = 37
+        Heading = 38
+        FirstBlock = 39
+        Figure = 40
+        EndOfSection = 41
+        EndOfGroup = 42
+        EndBlock = 43
+        DetailTable = 44
+        Detail = 45
+        CovarianceTable = 46
+        ContinuedSection = 47
+        Closing = 48
+        BeginBlock = 49
+        Begin = 50
+        Alternate = 51
     End Enum
     ''' <summary>
     ''' The three negative members are special settings, and 0 to 10 are explicit formats. A
