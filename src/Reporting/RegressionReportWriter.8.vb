@@ -41,7 +41,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
             ' it is N, so 20.
             AutoReportModule.AppendValues(_rowValues2(3), 0, _modelResult.N + _modelResult.Mdl.NoInt - 1, _doubleFlag, ListSamples.FormatNumberValue(1, _modelResult.FmtCorr), _doubleFlag, ListSamples.FormatNumberValue(_modelResult.SSTotal, _modelResult.FmtMS), _doubleFlag, ListSamples.FormatNumberValue(_modelResult.MSTotal, _modelResult.FmtMS), _doubleFlag, _headerState, "", 0) 'Total (Adjusted)
 
-            AutoReportModule.WriteTable(_headerState, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.[Double], 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
+            AutoReportModule.ApplyKeepTogetherLayout(_headerState, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.[Double], 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
         End With
 
     End Sub
@@ -59,7 +59,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
             AutoReportModule.AppendValues(StringTable.ReadString(1159733), 0, ListSamples.FormatNumberValue(_modelResult.PressAbs, _modelResult.FmtMS), _doubleFlag, ListSamples.FormatNumberValue(_modelResult.SumAbsResid, _modelResult.FmtMS), _doubleFlag, _headerState, "", 0) 'PRESS Abs
             AutoReportModule.AppendValues(StringTable.ReadString(861716), 0, ListSamples.FormatNumberValue(_modelResult.PressR2, _modelResult.FmtCorr), _doubleFlag, ListSamples.FormatNumberValue(_modelResult.RSquare, _modelResult.FmtCorr), _doubleFlag, _headerState, "", 0) 'R Square Pred
 
-            AutoReportModule.WriteTable(_headerState, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.[Double], 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
+            AutoReportModule.ApplyKeepTogetherLayout(_headerState, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.[Double], 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
         End With
 
     End Sub

@@ -33,7 +33,7 @@ Partial Friend NotInheritable Class WeibullReportWriter
             AutoReportModule.AppendValues(StringTable.ReadString(530886) & _scaleRowLabel, 0, .wMLE.Vc1(1, 2), Alignment, .wMLE.Vc1(2, 2), Alignment, CurrentHeType, "", 0)
             ' Writes out all rows appended since the title, so it must come after the last
             ' AppendValues.
-            AutoReportModule.WriteTable(CurrentHeType, MatrixPrintHelpers.Defaults.Alternative, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
+            AutoReportModule.ApplyKeepTogetherLayout(CurrentHeType, MatrixPrintHelpers.Defaults.Alternative, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
 
         End With
 
@@ -209,7 +209,7 @@ Partial Friend NotInheritable Class WeibullReportWriter
                 AutoReportModule.AppendValues(RowValues(1), Alignment, RowValues(2), Alignment, RowValues(3), Alignment, RowValues(4), Alignment, RowValues(5), Alignment, RowValues(6), Alignment, CurrentHeType, "", 0)
                 HeaderRowCount += 1
             Next
-            AutoReportModule.WriteTable(CurrentHeType, MatrixPrintHelpers.Defaults.Alternative, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
+            AutoReportModule.ApplyKeepTogetherLayout(CurrentHeType, MatrixPrintHelpers.Defaults.Alternative, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
 
 
         End With

@@ -56,7 +56,7 @@ Namespace ZENDEZO
             End If
             ' Every WriteTable call in this method passes the same layout arguments. A change to
             ' the table layout must be copied to each call, or the tables will differ.
-            If _choiceFlags.Prob = 1 Then AutoReportModule.WriteTable(_exportOptions, MatrixPrintHelpers.Defaults.Left, True, _
+            If _choiceFlags.Prob = 1 Then AutoReportModule.ApplyKeepTogetherLayout(_exportOptions, MatrixPrintHelpers.Defaults.Left, True, _
                                                                "", "", AutoReportModule.BlockKind.Default2, Enums._Precision.Double, _
                                                                1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
             ' Clearing Prob here keeps the previous group's marker from writing a table for this
@@ -65,21 +65,21 @@ Namespace ZENDEZO
             If _choiceFlags.CondTotal <> 0 Then HypothesisReport.BuildReportRow(82, _choiceFlags, _bootSettings, _exportOptions)
             If _choiceFlags.CondProportion <> 0 Then HypothesisReport.BuildReportRow(83, _choiceFlags, _bootSettings, _exportOptions)
             If _choiceFlags.CondPercent <> 0 Then HypothesisReport.BuildReportRow(84, _choiceFlags, _bootSettings, _exportOptions)
-            If _choiceFlags.Prob = 1 Then AutoReportModule.WriteTable(_exportOptions, MatrixPrintHelpers.Defaults.Left, True, _
+            If _choiceFlags.Prob = 1 Then AutoReportModule.ApplyKeepTogetherLayout(_exportOptions, MatrixPrintHelpers.Defaults.Left, True, _
                                                                "", "", AutoReportModule.BlockKind.Default2, Enums._Precision.Double, _
                                                                1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
             _choiceFlags.Prob = 0
             If _choiceFlags.ContTotal <> 0 Then HypothesisReport.BuildReportRow(87, _choiceFlags, _bootSettings, _exportOptions)
             If _choiceFlags.ContProportion <> 0 Then HypothesisReport.BuildReportRow(88, _choiceFlags, _bootSettings, _exportOptions)
             If _choiceFlags.ContPercent <> 0 Then HypothesisReport.BuildReportRow(89, _choiceFlags, _bootSettings, _exportOptions)
-            If _choiceFlags.Prob = 1 Then AutoReportModule.WriteTable(_exportOptions, MatrixPrintHelpers.Defaults.Left, True, _
+            If _choiceFlags.Prob = 1 Then AutoReportModule.ApplyKeepTogetherLayout(_exportOptions, MatrixPrintHelpers.Defaults.Left, True, _
                                                                "", "", AutoReportModule.BlockKind.Default2, Enums._Precision.Double, _
                                                                1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
             _choiceFlags.Prob = 0
             If _choiceFlags.CumTotal <> 0 Then HypothesisReport.BuildReportRow(92, _choiceFlags, _bootSettings, _exportOptions)
             If _choiceFlags.CumProportion <> 0 Then HypothesisReport.BuildReportRow(93, _choiceFlags, _bootSettings, _exportOptions)
             If _choiceFlags.CumPercent <> 0 Then HypothesisReport.BuildReportRow(94, _choiceFlags, _bootSettings, _exportOptions)
-            If _choiceFlags.Prob = 1 Then AutoReportModule.WriteTable(_exportOptions, MatrixPrintHelpers.Defaults.Left, True, _
+            If _choiceFlags.Prob = 1 Then AutoReportModule.ApplyKeepTogetherLayout(_exportOptions, MatrixPrintHelpers.Defaults.Left, True, _
                                                                "", "", AutoReportModule.BlockKind.Default2, Enums._Precision.Double, _
                                                                1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
             _choiceFlags.Prob = 0
@@ -87,7 +87,7 @@ Namespace ZENDEZO
             If _choiceFlags.ComplementaryProportion <> 0 Then HypothesisReport.BuildReportRow(160, _choiceFlags, _bootSettings, _exportOptions)
             If _choiceFlags.ComplementaryPercent <> 0 Then HypothesisReport.BuildReportRow(161, _choiceFlags, _bootSettings, _exportOptions)
             If _choiceFlags.ComplementarySuccessPercent <> 0 Then HypothesisReport.BuildReportRow(162, _choiceFlags, _bootSettings, _exportOptions)
-            If _choiceFlags.Prob = 1 Then AutoReportModule.WriteTable(_exportOptions, MatrixPrintHelpers.Defaults.Left, True, _
+            If _choiceFlags.Prob = 1 Then AutoReportModule.ApplyKeepTogetherLayout(_exportOptions, MatrixPrintHelpers.Defaults.Left, True, _
                                                                "", "", AutoReportModule.BlockKind.Default2, Enums._Precision.Double, _
                                                                1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
             _choiceFlags.Prob = 0
@@ -103,7 +103,7 @@ Namespace ZENDEZO
             If _choiceFlags.LevPerc <> 0 Then HypothesisReport.BuildReportRow(128, _choiceFlags, _bootSettings, _exportOptions)
             If _choiceFlags.OppLevFreq <> 0 Then HypothesisReport.BuildReportRow(129, _choiceFlags, _bootSettings, _exportOptions)
             If _choiceFlags.OppLevPerc <> 0 Then HypothesisReport.BuildReportRow(130, _choiceFlags, _bootSettings, _exportOptions)
-            If _choiceFlags.Prob = 1 Then AutoReportModule.WriteTable(_exportOptions, MatrixPrintHelpers.Defaults.Left, True, _
+            If _choiceFlags.Prob = 1 Then AutoReportModule.ApplyKeepTogetherLayout(_exportOptions, MatrixPrintHelpers.Defaults.Left, True, _
                                                                "", "", AutoReportModule.BlockKind.Default2, Enums._Precision.Double, _
                                                                1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
             _choiceFlags.Prob = 0
@@ -111,7 +111,7 @@ Namespace ZENDEZO
             If _choiceFlags.LevPercCond <> 0 Then HypothesisReport.BuildReportRow(144, _choiceFlags, _bootSettings, _exportOptions)
             If _choiceFlags.OppLevFreqCond <> 0 Then HypothesisReport.BuildReportRow(145, _choiceFlags, _bootSettings, _exportOptions)
             If _choiceFlags.OppLevPercCond <> 0 Then HypothesisReport.BuildReportRow(146, _choiceFlags, _bootSettings, _exportOptions)
-            If _choiceFlags.Prob = 1 Then AutoReportModule.WriteTable(_exportOptions, MatrixPrintHelpers.Defaults.Left, True, _
+            If _choiceFlags.Prob = 1 Then AutoReportModule.ApplyKeepTogetherLayout(_exportOptions, MatrixPrintHelpers.Defaults.Left, True, _
                                                                "", "", AutoReportModule.BlockKind.Default2, Enums._Precision.Double, _
                                                                1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
             _choiceFlags.Prob = 0
@@ -119,7 +119,7 @@ Namespace ZENDEZO
             If _choiceFlags.ContLevPerc <> 0 Then HypothesisReport.BuildReportRow(112, _choiceFlags, _bootSettings, _exportOptions)
             If _choiceFlags.ContOppLevFreq <> 0 Then HypothesisReport.BuildReportRow(113, _choiceFlags, _bootSettings, _exportOptions)
             If _choiceFlags.ContOppLevPerc <> 0 Then HypothesisReport.BuildReportRow(114, _choiceFlags, _bootSettings, _exportOptions)
-            If _choiceFlags.Prob = 1 Then AutoReportModule.WriteTable(_exportOptions, MatrixPrintHelpers.Defaults.Left, True, _
+            If _choiceFlags.Prob = 1 Then AutoReportModule.ApplyKeepTogetherLayout(_exportOptions, MatrixPrintHelpers.Defaults.Left, True, _
                                                                "", "", AutoReportModule.BlockKind.Default2, Enums._Precision.Double, _
                                                                1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
             _choiceFlags.Prob = 0
@@ -127,7 +127,7 @@ Namespace ZENDEZO
             If _choiceFlags.CumLevPerc <> 0 Then HypothesisReport.BuildReportRow(102, _choiceFlags, _bootSettings, _exportOptions)
             If _choiceFlags.CumOppLevFreq <> 0 Then HypothesisReport.BuildReportRow(103, _choiceFlags, _bootSettings, _exportOptions)
             If _choiceFlags.CumOppLevPerc <> 0 Then HypothesisReport.BuildReportRow(104, _choiceFlags, _bootSettings, _exportOptions)
-            If _choiceFlags.Prob = 1 Then AutoReportModule.WriteTable(_exportOptions, MatrixPrintHelpers.Defaults.Left, True, _
+            If _choiceFlags.Prob = 1 Then AutoReportModule.ApplyKeepTogetherLayout(_exportOptions, MatrixPrintHelpers.Defaults.Left, True, _
                                                                "", "", AutoReportModule.BlockKind.Default2, Enums._Precision.Double, _
                                                                1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
         End Sub
