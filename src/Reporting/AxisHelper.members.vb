@@ -125,5 +125,31 @@ Partial Module AxisHelper
     Friend Sub DrawAxisLine(ByVal part As Integer, ByRef axis As LegendStructures.AxisParmsType, ByRef meta As LegendStructures.MetaType, ByRef canvas As Graphics)
         DrawAxisPart(part, axis, meta, canvas)
     End Sub
+    Friend Sub DefineTickLabels(ByVal part As Integer, ByRef axis As LegendStructures.AxisParmsType, ByRef meta As LegendStructures.MetaType, ByRef canvas As Graphics)
+        DrawAxisPart(part, axis, meta, canvas)
+    End Sub
+    Friend Sub SAD_ColorSpecificationOrder(ByVal part As Integer, ByRef axis As LegendStructures.AxisParmsType, ByRef meta As LegendStructures.MetaType, ByRef canvas As Graphics)
+        DrawAxisPart(part, axis, meta, canvas)
+    End Sub
+    Friend Sub ComputeAxisSizes(ByVal part As Integer, ByRef axis As LegendStructures.AxisParmsType, ByRef meta As LegendStructures.MetaType, ByRef canvas As Graphics)
+        DrawAxisPart(part, axis, meta, canvas)
+    End Sub
+    Friend Sub GroupCount(ByVal part As Integer, ByRef axis As LegendStructures.AxisParmsType, ByRef meta As LegendStructures.MetaType, ByRef canvas As Graphics)
+        DrawAxisPart(part, axis, meta, canvas)
+    End Sub
+    ''' <summary>
+    ''' Automatic decimals for values running from minValue to maxValue: the decimals that
+    ''' AxisScaling.GetDecimalPlaces finds for the two ends become format.NumDecimals.
+    ''' </summary>
+    Friend Sub SetAutoDecimals(ByVal minValue As Double, ByVal maxValue As Double, ByRef format As LegendStructures.NumberFormatStructure)
+        format.NumDecimals = AxisScaling.GetDecimalPlaces(0, 2, New Double() {0, minValue, maxValue})
+    End Sub
+    Friend Sub DataDecimals(ByVal minValue As Double, ByVal maxValue As Double, ByRef format As LegendStructures.NumberFormatStructure)
+        SetAutoDecimals(minValue, maxValue, format)
+    End Sub
+    ''' <summary>Automatic decimals for tick values(1 To count), through AxisScaling.GetDecimalPlaces.</summary>
+    Friend Sub DecimalsCalc(ByVal count As Integer, ByVal values() As Double, ByRef format As LegendStructures.NumberFormatStructure)
+        format.NumDecimals = AxisScaling.GetDecimalPlaces(0, count, values)
+    End Sub
 End Module
 End Namespace
