@@ -151,5 +151,8 @@ Partial Module AxisHelper
     Friend Sub DecimalsCalc(ByVal count As Integer, ByVal values() As Double, ByRef format As LegendStructures.NumberFormatStructure)
         format.NumDecimals = AxisScaling.GetDecimalPlaces(0, count, values)
     End Sub
+    Friend Sub SetAutoDecimals(ByVal count As Integer, ByVal values() As Double, ByRef format As LegendStructures.NumberFormatStructure)
+        DecimalsCalc(count, values, format)
+    End Sub
 End Module
 End Namespace
