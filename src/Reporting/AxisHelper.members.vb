@@ -154,5 +154,11 @@ Partial Module AxisHelper
     Friend Sub SetAutoDecimals(ByVal count As Integer, ByVal values() As Double, ByRef format As LegendStructures.NumberFormatStructure)
         DecimalsCalc(count, values, format)
     End Sub
+    Friend Sub AutoDecimals(ByVal minValue As Double, ByVal maxValue As Double, ByRef format As LegendStructures.NumberFormatStructure)
+        SetAutoDecimals(minValue, maxValue, format)
+    End Sub
+    Friend Sub FillRect(ByVal transparency As Integer, ByVal fill As LegendStructures.FillStructure, ByVal left As Integer, ByVal right As Integer, ByVal bottom As Integer, ByVal top As Integer, ByRef canvas As Graphics)
+        FillRectangle(transparency, fill, left, right, bottom, top, canvas)
+    End Sub
 End Module
 End Namespace
