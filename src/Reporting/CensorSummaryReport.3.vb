@@ -18,10 +18,10 @@ Namespace Reporting
 
             Fraction = 0
             CensorRegions = New AnalysisModels.CensorObservation(TopIndex) {}
-            Grid = New Double(Nx1, TopIndex) {}
+            Grid = New Double(CensorRegion.Nx1, TopIndex) {}
             ReDim Coefficients(TopIndex)
 
-            If IntervalVar > 0 Then
+            If CensorRegion.IntervalVar > 0 Then
                 ReDim Residuals(TopIndex)
             Else
                 ' Residuals only holds interval end times, so it gets full length only when an
@@ -34,31 +34,31 @@ Namespace Reporting
 
             Order = 0
             Group = 0
-            NumRowsMissing = 0
-            NumRowsFail = 0
-            NumRowsCensor = 0
-            NumIntCensorRows = 0
-            NumLeftCensorRows = 0
-            SumCensorCount = 0#
-            SumFailedCount = 0#
-            SumIntCensorCount = 0#
-            SumLeftCensorCount = 0#
+            CensorRegion.NumRowsMissing = 0
+            CensorRegion.NumRowsFail = 0
+            CensorRegion.NumRowsCensor = 0
+            CensorRegion.NumIntCensorRows = 0
+            CensorRegion.NumLeftCensorRows = 0
+            CensorRegion.SumCensorCount = 0#
+            CensorRegion.SumFailedCount = 0#
+            CensorRegion.SumIntCensorCount = 0#
+            CensorRegion.SumLeftCensorCount = 0#
             ' These limits act as sentinels, so the first included value always replaces them.
             ' They stay in place if no row qualifies.
-            MinStress = 1.7E+308
-            MaxStress = -1.7E+308
+            CensorRegion.MinStress = 1.7E+308
+            CensorRegion.MaxStress = -1.7E+308
 
-            TMax = -1.7E+308
-            TMaxFail = -1.7E+308
-            TMaxCensor = -1.7E+308
-            TMin = 1.7E+308
-            TMinFail = 1.7E+308
-            TMinCensor = 1.7E+308
-            TMaxICensor = -1.7E+308
-            TMaxLCensor = -1.7E+308
-            TMinICensor = 1.7E+308
-            TMinLCensor = 1.7E+308
-            ReDim Ave(Limit)
+            CensorRegion.TMax = -1.7E+308
+            CensorRegion.TMaxFail = -1.7E+308
+            CensorRegion.TMaxCensor = -1.7E+308
+            CensorRegion.TMin = 1.7E+308
+            CensorRegion.TMinFail = 1.7E+308
+            CensorRegion.TMinCensor = 1.7E+308
+            CensorRegion.TMaxICensor = -1.7E+308
+            CensorRegion.TMaxLCensor = -1.7E+308
+            CensorRegion.TMinICensor = 1.7E+308
+            CensorRegion.TMinLCensor = 1.7E+308
+            ReDim CensorRegion.Ave(Limit)
 
             For Layer = 1 To TopIndex
 
@@ -108,17 +108,17 @@ Namespace Reporting
                         ' MaxStress are in the original units.
                         Estimates(Order) = Grid(2, Order)
 
-                        If Estimates(Order) < MinStress Then
-                            MinStress = Estimates(Order)
+                        If Estimates(Order) < CensorRegion.MinStress Then
+                            CensorRegion.MinStress = Estimates(Order)
                         End If
 
-                        If Estimates(Order) > MaxStress Then
-                            MaxStress = Estimates(Order)
+                        If Estimates(Order) > CensorRegion.MaxStress Then
+                            CensorRegion.MaxStress = Estimates(Order)
                         End If
 
-                        If StressVar > 0 Then
+                        If CensorRegion.StressVar > 0 Then
                             'Logtransform stess values if asked for
-                            Grid(2, Order) = CensoredLikelihood.ComputeLogRatio(Grid(2, Order), StressA, StressB, LogFlag)
+                            Grid(2, Order) = CensoredLikelihood.ComputeLogRatio(Grid(2, Order), CensorRegion.StressA, CensorRegion.StressB, CensorRegion.LogFlag)
 
                         End If
 
@@ -137,19 +137,19 @@ Namespace Reporting
 
                                 CensorRegions(Order).Column = 1
 
-                            ElseIf Locale = CFail Then
+                            ElseIf Locale = CensorRegion.CFail Then
 
                                 CensorRegions(Order).Column = 1
 
-                            ElseIf Locale = CRight Then
+                            ElseIf Locale = CensorRegion.CRight Then
 
                                 CensorRegions(Order).Column = 0
 
-                            ElseIf Locale = CLeft Then
+                            ElseIf Locale = CensorRegion.CLeft Then
 
                                 CensorRegions(Order).Column = 2
 
-                            ElseIf Locale = CInterval Then
+                            ElseIf Locale = CensorRegion.CInterval Then
 
                                 CensorRegions(Order).Column = 3
 
@@ -199,9 +199,9 @@ Namespace Reporting
                         ' no interval variable, excludes the row.
                         If CensorRegions(Order).Column = 3 AndAlso Columns = 0 Then
 
-                            If IntervalVar > 0 Then
+                            If CensorRegion.IntervalVar > 0 Then
 
-                                Maximum = CDbl(Cells(IntervalVar))
+                                Maximum = CDbl(Cells(CensorRegion.IntervalVar))
 
                                 If Maximum = 0 Then Maximum = Ratio
 
@@ -275,12 +275,12 @@ Namespace Reporting
 
                         If Columns = 0 Then
 
-                            If TMax < Coefficients(Order) Then
-                                TMax = Coefficients(Order)
+                            If CensorRegion.TMax < Coefficients(Order) Then
+                                CensorRegion.TMax = Coefficients(Order)
                             End If
 
-                            If TMin > Coefficients(Order) Then
-                                TMin = Coefficients(Order)
+                            If CensorRegion.TMin > Coefficients(Order) Then
+                                CensorRegion.TMin = Coefficients(Order)
                             End If
 
                             ' Weighted covariate sums gather from failed, left-censored and
@@ -290,76 +290,76 @@ Namespace Reporting
                                 Case 0
 
                                     'rows censored
-                                    NumRowsCensor += 1
-                                    SumCensorCount += Minimum
+                                    CensorRegion.NumRowsCensor += 1
+                                    CensorRegion.SumCensorCount += Minimum
 
-                                    If TMaxCensor < Coefficients(Order) Then TMaxCensor = Coefficients(Order)
-                                    If TMinCensor > Coefficients(Order) Then TMinCensor = Coefficients(Order)
+                                    If CensorRegion.TMaxCensor < Coefficients(Order) Then CensorRegion.TMaxCensor = Coefficients(Order)
+                                    If CensorRegion.TMinCensor > Coefficients(Order) Then CensorRegion.TMinCensor = Coefficients(Order)
 
                                 Case 1
 
-                                    NumRowsFail += 1
+                                    CensorRegion.NumRowsFail += 1
 
-                                    For RightIndex = 1 To Nx1
+                                    For RightIndex = 1 To CensorRegion.Nx1
 
-                                        Ave(RightIndex) += Minimum * Cells(Values(RightIndex).VarNo)
+                                        CensorRegion.Ave(RightIndex) += Minimum * Cells(Values(RightIndex).VarNo)
 
                                     Next RightIndex
 
-                                    SumFailedCount += Minimum
+                                    CensorRegion.SumFailedCount += Minimum
 
-                                    If TMaxFail < Coefficients(Order) Then TMaxFail = Coefficients(Order)
-                                    If TMinFail > Coefficients(Order) Then TMinFail = Coefficients(Order)
+                                    If CensorRegion.TMaxFail < Coefficients(Order) Then CensorRegion.TMaxFail = Coefficients(Order)
+                                    If CensorRegion.TMinFail > Coefficients(Order) Then CensorRegion.TMinFail = Coefficients(Order)
 
                                 Case 2
 
-                                    NumLeftCensorRows += 1
+                                    CensorRegion.NumLeftCensorRows += 1
 
-                                    For RightIndex = 1 To Nx1
-                                        Ave(RightIndex) += Minimum * Cells(Values(RightIndex).VarNo)
+                                    For RightIndex = 1 To CensorRegion.Nx1
+                                        CensorRegion.Ave(RightIndex) += Minimum * Cells(Values(RightIndex).VarNo)
 
                                     Next RightIndex
 
-                                    SumLeftCensorCount += Minimum
+                                    CensorRegion.SumLeftCensorCount += Minimum
 
-                                    If TMaxLCensor < Coefficients(Order) Then TMaxLCensor = Coefficients(Order)
-                                    If TMinLCensor > Coefficients(Order) Then TMinLCensor = Coefficients(Order)
+                                    If CensorRegion.TMaxLCensor < Coefficients(Order) Then CensorRegion.TMaxLCensor = Coefficients(Order)
+                                    If CensorRegion.TMinLCensor > Coefficients(Order) Then CensorRegion.TMinLCensor = Coefficients(Order)
 
                                 Case 3
 
-                                    NumIntCensorRows += 1
+                                    CensorRegion.NumIntCensorRows += 1
 
-                                    For RightIndex = 1 To Nx1
-                                        Ave(RightIndex) += Minimum * Cells(Values(RightIndex).VarNo)
+                                    For RightIndex = 1 To CensorRegion.Nx1
+                                        CensorRegion.Ave(RightIndex) += Minimum * Cells(Values(RightIndex).VarNo)
 
                                     Next RightIndex
 
-                                    SumIntCensorCount += Minimum
+                                    CensorRegion.SumIntCensorCount += Minimum
 
-                                    If TMaxICensor < Coefficients(Order) Then
-                                        TMaxICensor = Coefficients(Order)
+                                    If CensorRegion.TMaxICensor < Coefficients(Order) Then
+                                        CensorRegion.TMaxICensor = Coefficients(Order)
                                     End If
 
-                                    If TMinICensor > Coefficients(Order) Then
-                                        TMinICensor = Coefficients(Order)
+                                    If CensorRegion.TMinICensor > Coefficients(Order) Then
+                                        CensorRegion.TMinICensor = Coefficients(Order)
                                     End If
 
                                     ' Both interval bounds widen the interval range and the
                                     ' overall TMin and TMax.
-                                    If TMaxICensor < Residuals(Order) Then
-                                        TMaxICensor = Residuals(Order)
+                                    If CensorRegion.TMaxICensor < Residuals(Order) Then
+                                        CensorRegion.TMaxICensor = Residuals(Order)
                                     End If
 
-                                    If TMinICensor > Residuals(Order) Then
-                                        TMinICensor = Residuals(Order)
+                                    If CensorRegion.TMinICensor > Residuals(Order) Then
+                                        CensorRegion.TMinICensor = Residuals(Order)
                                     End If
 
-                                    If TMax < Residuals(Order) Then
-                                        TMax = Residuals(Order)
+                                    If CensorRegion.TMax < Residuals(Order) Then
+                                        CensorRegion.TMax = Residuals(Order)
                                     End If
 
-                                    If TMin > Residuals(Order) Then
-                                        TMin = Residuals(Order)
+                                    If CensorRegion.TMin > Residuals(Order) Then
+                                        CensorRegion.TMin = Residuals(Order)
 
                                     End If
 
@@ -368,7 +368,7 @@ Namespace Reporting
                         Else
                             ' The row keeps its slot, with sentinel time and zero weight, and
                             ' Group counts these rows.
-                            NumRowsMissing += 1
+                            CensorRegion.NumRowsMissing += 1
 
                             'count filtered rows
 
@@ -378,7 +378,7 @@ Namespace Reporting
 
                     Else
 
-                        NumRowsMissing += 1
+                        CensorRegion.NumRowsMissing += 1
 
                     End If
 
@@ -390,7 +390,7 @@ Namespace Reporting
 
             ' Excluded rows that hold slots also count toward Order here. Returning early leaves
             ' the arrays untrimmed.
-            If Order < Nx1 Then
+            If Order < CensorRegion.Nx1 Then
 
                 Title = Headers(15)
                 Exit Sub
@@ -399,21 +399,21 @@ Namespace Reporting
 
             ' Right-censored rows carry no exact or bounded failure information, so they do not
             ' count toward the needed total.
-            If NumRowsFail + NumIntCensorRows + NumLeftCensorRows < Nx1 Then
+            If CensorRegion.NumRowsFail + CensorRegion.NumIntCensorRows + CensorRegion.NumLeftCensorRows < CensorRegion.Nx1 Then
 
                 Title = Headers(15)
                 Exit Sub
 
             End If
 
-            [Step] = SumFailedCount + SumIntCensorCount + SumLeftCensorCount
+            [Step] = CensorRegion.SumFailedCount + CensorRegion.SumIntCensorCount + CensorRegion.SumLeftCensorCount
 
             ' Converts sums into weighted means. For example, weights 2 and 3 with values 10 and
             ' 20 give (20 + 60) / 5 = 16. A total of zero leaves the sums unchanged.
             If [Step] > 0.0 Then
 
-                For RightIndex = 1 To Nx1
-                    Ave(RightIndex) = Ave(RightIndex) / [Step]
+                For RightIndex = 1 To CensorRegion.Nx1
+                    CensorRegion.Ave(RightIndex) = CensorRegion.Ave(RightIndex) / [Step]
 
                 Next RightIndex
 
@@ -421,12 +421,12 @@ Namespace Reporting
 
             ReDim Preserve CensorRegions(Order)
 
-            ReDim Preserve Grid(Nx1, Order)
+            ReDim Preserve Grid(CensorRegion.Nx1, Order)
 
             ReDim Preserve Coefficients(Order)
 
             ' With no interval variable, Residuals keeps its length of 2.
-            If IntervalVar > 0 Then ReDim Preserve Residuals(Order)
+            If CensorRegion.IntervalVar > 0 Then ReDim Preserve Residuals(Order)
 
             ReDim Preserve Samples(Order)
 
@@ -436,7 +436,7 @@ Namespace Reporting
             End If
 
             ' TMax here includes interval end bounds and bounds the parsed reporting times.
-            SpecParser.ParseIntervals(PanelObjects(11).V(0), TMax, NumRelTimes, RelTimes)
+            SpecParser.ParseIntervals(PanelObjects(11).V(0), CensorRegion.TMax, CensorRegion.NumRelTimes, CensorRegion.RelTimes)
 
         End Sub
 

@@ -2470,5 +2470,79 @@ Module PlotPresets
         End Function
     End Structure
 
+    ''' <summary>A plot option's Active, Custom and Show switches: 0 off, 1 on.</summary>
+    Public Enum OffOn As Integer
+        Off = 0
+        [On] = 1
+    End Enum
+
+    ''' <summary>The passes of a legend drawing routine: 1 measures, 2 lays out, 3 paints.</summary>
+    Public Enum LegendLayoutPass As Integer
+        LegendDimensionPass = 1
+        LegendDrawPass = 2
+        LegendPositionFullPass = 3
+    End Enum
+
+    ''' <summary>Legend.VertSpacingType: rows spaced by the box height or by the text height.</summary>
+    Public Enum LabelSpacingType As Integer
+        MajorTextCenter = 0
+        MinorTextCenter = 1
+    End Enum
+
+    ''' <summary>Legend.Orientation: entries stacked down (0) or across (1).</summary>
+    Public Enum DisplayType As Integer
+        Vertical = 0
+        Horizontal = 1
+    End Enum
+
+    ''' <summary>Legend.TLabColorSource: the default text colour, the symbol fill or the symbol border.</summary>
+    Public Enum TextLabelStyle As Integer
+        Custom = 0
+        Symbol = 1
+        SymbolText = 2
+    End Enum
+
+    ''' <summary>TextLabels(k).LabelOrder: group text then label text, label then group, group alone, label alone.</summary>
+    Public Enum TextLabelOrder As Integer
+        VarParam = 0
+        ParamVar = 1
+        Var = 2
+        Param = 3
+    End Enum
+
+    ''' <summary>The Placement of PlotFormFactory.DrawTextLine: 1 starts the text right of the anchor.</summary>
+    Public Enum TxAlign As Integer
+        Left = 1
+    End Enum
+
+    ''' <summary>Legend.GLabSymDisplayType: the group's own symbol, a square or a circle.</summary>
+    Public Enum LegendDisplayTypes As Integer
+        ByData = 0
+        AsSquare = 1
+        AsCircle = 2
+    End Enum
+
+    ''' <summary>A text line's VertAlign, 0 as the legend entries set it.</summary>
+    Public Enum VertPos As Integer
+        Left = 0
+    End Enum
+
+    ''' <summary>Legend.TLabWidthSource: 1 takes the common width kept on TextLabels(0).</summary>
+    Public Enum SourceType As Integer
+        CommonSource = 1
+    End Enum
+
+    ''' <summary>TextLabels(k).ShowByGroups: one line for the layer, or one line for each group.</summary>
+    Public Enum TextLineLabels As Integer
+        AsOneLine = 0
+        ForEachGroup = 1
+    End Enum
+
+    ''' <summary>TextLabels(k).ShowSymbols: a symbol for each layer line or for each group's text.</summary>
+    Public Enum TextLabelSymbols As Integer
+        SymbolForEachVariable = 0
+        SymbolForEachText = 1
+    End Enum
+
 End Module
 End Namespace
