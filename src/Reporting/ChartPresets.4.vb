@@ -36,7 +36,7 @@ Partial Module ChartPresets
             Select Case plot.Legend.Position
                 ' The row positions also reserve side space in the left and right sections, so
                 ' they take room on two edges.
-                Case TopLeft, TopCenter, TopRight, TopRowLeft, TopRowRight 'legend at the Top
+                Case ZENDEZO.Enums._LegendPosition.TopLeft, ZENDEZO.Enums._LegendPosition.TopCenter, ZENDEZO.Enums._LegendPosition.TopRight, ZENDEZO.Enums._LegendPosition.TopLeftCorner, ZENDEZO.Enums._LegendPosition.TopRightCorner 'legend at the Top
                     plot.Meta.AxisLoc(2) += plot.Legend.Margin(2)
                     plot.Legend.Top = plot.Meta.AxisLoc(2)
                     plot.Meta.AxisLoc(2) += (plot.Legend.Height + plot.Legend.Margin(3))
@@ -128,7 +128,7 @@ Partial Module ChartPresets
         'Legend at Bottom
         If plot.Legend.ShowLegend <> 0 And plot.Legend.Inside = 0 Then
             Select Case plot.Legend.Position
-                Case BottomLeft, BottomCenter, BottomRight, BottomRowLeft, BottomRowRight 'legend at the bottom
+                Case ZENDEZO.Enums._LegendPosition.BottomLeft, ZENDEZO.Enums._LegendPosition.BottomCenter, ZENDEZO.Enums._LegendPosition.BottomRight, ZENDEZO.Enums._LegendPosition.BottomLeftCorner, ZENDEZO.Enums._LegendPosition.BottomRightCorner 'legend at the bottom
                     bottomLoc += plot.Legend.Margin(2)
                     plot.Legend.Top = bottomLoc
                     bottomLoc += (plot.Legend.Height + plot.Legend.Margin(3))
@@ -160,7 +160,7 @@ Partial Module ChartPresets
         'legend at Left
         If plot.Legend.ShowLegend <> 0 And plot.Legend.Inside = 0 Then
             Select Case plot.Legend.Position
-                Case LeftTop, LeftCenter, LeftBottom, TopRowLeft, BottomRowLeft 'legend at the left
+                Case ZENDEZO.Enums._LegendPosition.LeftTop, ZENDEZO.Enums._LegendPosition.LeftCenter, ZENDEZO.Enums._LegendPosition.LeftBottom, ZENDEZO.Enums._LegendPosition.TopLeftCorner, ZENDEZO.Enums._LegendPosition.BottomLeftCorner 'legend at the left
                     plot.Meta.AxisLoc(0) += plot.Legend.Margin(0)
                     plot.Legend.Left = plot.Meta.AxisLoc(0)
                     plot.Meta.AxisLoc(0) += (plot.Legend.Width + plot.Legend.Margin(1))
@@ -299,7 +299,7 @@ Partial Module ChartPresets
         'legend at Right
         If plot.Legend.ShowLegend <> 0 And plot.Legend.Inside = 0 Then
             Select Case plot.Legend.Position
-                Case RightTop, RightCenter, RightBottom, TopRowRight, BottomRowRight 'legend at the right
+                Case ZENDEZO.Enums._LegendPosition.RightTop, ZENDEZO.Enums._LegendPosition.RightCenter, ZENDEZO.Enums._LegendPosition.RightBottom, ZENDEZO.Enums._LegendPosition.TopRightCorner, ZENDEZO.Enums._LegendPosition.BottomRightCorner 'legend at the right
                     rightLoc += plot.Legend.Margin(0)
                     plot.Legend.Left = rightLoc
                     rightLoc += (plot.Legend.Width + plot.Legend.Margin(1))
@@ -339,25 +339,25 @@ Partial Module ChartPresets
 
             If plot.Legend.Inside = 1 Then
                 Select Case plot.Legend.Position
-                    Case RightTop, RightCenter, RightBottom
+                    Case ZENDEZO.Enums._LegendPosition.RightTop, ZENDEZO.Enums._LegendPosition.RightCenter, ZENDEZO.Enums._LegendPosition.RightBottom
                         plot.Legend.Left = plot.Meta.AxisLoc(1) - plot.Legend.Width - plot.Legend.Margin(1)
-                    Case TopLeft, TopCenter, TopRight
+                    Case ZENDEZO.Enums._LegendPosition.TopLeft, ZENDEZO.Enums._LegendPosition.TopCenter, ZENDEZO.Enums._LegendPosition.TopRight
                         plot.Legend.Top = plot.Meta.AxisLoc(2) + plot.Legend.Margin(2)
-                    Case LeftTop, LeftCenter, LeftBottom
+                    Case ZENDEZO.Enums._LegendPosition.LeftTop, ZENDEZO.Enums._LegendPosition.LeftCenter, ZENDEZO.Enums._LegendPosition.LeftBottom
                         plot.Legend.Left = plot.Meta.AxisLoc(0) + plot.Legend.Margin(0)
-                    Case BottomLeft, BottomCenter, BottomRight
+                    Case ZENDEZO.Enums._LegendPosition.BottomLeft, ZENDEZO.Enums._LegendPosition.BottomCenter, ZENDEZO.Enums._LegendPosition.BottomRight
                         plot.Legend.Top = plot.Meta.AxisLoc(3) - plot.Legend.Height - plot.Legend.Margin(3)
                 End Select
             End If
 
             Select Case plot.Legend.Position
-                Case LeftTop, RightTop
+                Case ZENDEZO.Enums._LegendPosition.LeftTop, ZENDEZO.Enums._LegendPosition.RightTop
                     If plot.Legend.Inside = 0 Then
                         plot.Legend.Top = plot.Meta.AxisLoc(2)
                     Else
                         plot.Legend.Top = plot.Meta.AxisLoc(2) + plot.Legend.Margin(2)
                     End If
-                Case LeftCenter
+                Case ZENDEZO.Enums._LegendPosition.LeftCenter
                     spanHeight = System.Math.Abs(plot.Meta.AxisLoc(3) - plot.Meta.AxisLoc(2))
                     'note: legend is position in Plot coordinates when data region becomes 0
                     If spanHeight > plot.Legend.Height Then
@@ -365,7 +365,7 @@ Partial Module ChartPresets
                     Else
                         plot.Legend.Top = plot.Meta.AxisLoc(2)
                     End If
-                Case RightCenter
+                Case ZENDEZO.Enums._LegendPosition.RightCenter
                     spanHeight = System.Math.Abs(plot.Meta.AxisLoc(3) - plot.Meta.AxisLoc(2))
                     'note: legend is position in Plot coordinates when data region becomes 0
                     If spanHeight > plot.Legend.Height Then
@@ -375,7 +375,7 @@ Partial Module ChartPresets
                     End If
                 ' An outside legend is bottom-aligned with the data edge. With a span of 300 and a
                 ' height of 100, Top becomes AxisLoc(2) + 200.
-                Case LeftBottom, RightBottom
+                Case ZENDEZO.Enums._LegendPosition.LeftBottom, ZENDEZO.Enums._LegendPosition.RightBottom
                     If plot.Legend.Inside = 0 Then
                         spanHeight = System.Math.Abs(plot.Meta.AxisLoc(3) - plot.Meta.AxisLoc(2))
                         If spanHeight > plot.Legend.Height Then
@@ -386,13 +386,13 @@ Partial Module ChartPresets
                     Else
                         plot.Legend.Top = plot.Meta.AxisLoc(3) - plot.Legend.Height - plot.Legend.Margin(3)
                     End If
-                Case TopLeft, BottomLeft
+                Case ZENDEZO.Enums._LegendPosition.TopLeft, ZENDEZO.Enums._LegendPosition.BottomLeft
                     If plot.Legend.Inside = 0 Then
                         plot.Legend.Left = plot.Meta.AxisLoc(0)
                     Else
                         plot.Legend.Left = plot.Meta.AxisLoc(0) + plot.Legend.Margin(0)
                     End If
-                Case TopCenter, BottomCenter
+                Case ZENDEZO.Enums._LegendPosition.TopCenter, ZENDEZO.Enums._LegendPosition.BottomCenter
                     spanWidth = System.Math.Abs(plot.Meta.AxisLoc(0) - plot.Meta.AxisLoc(1))
                     'note: legend is position in Plot coordinates when data region becomes 0
                     If spanWidth > plot.Legend.Width Then
@@ -400,7 +400,7 @@ Partial Module ChartPresets
                     Else
                         plot.Legend.Left = plot.Meta.AxisLoc(0)
                     End If
-                Case TopRight, BottomRight
+                Case ZENDEZO.Enums._LegendPosition.TopRight, ZENDEZO.Enums._LegendPosition.BottomRight
                     If plot.Legend.Inside = 0 Then
                         spanWidth = System.Math.Abs(plot.Meta.AxisLoc(0) - plot.Meta.AxisLoc(1))
                         If spanWidth > plot.Legend.Width Then
@@ -419,36 +419,36 @@ Partial Module ChartPresets
             Select Case plot.Legend.Inside
                 Case 1
                     Select Case plot.Legend.Position
-                        Case TopCenter
+                        Case ZENDEZO.Enums._LegendPosition.TopCenter
                             plot.Legend.Top -= plot.Meta.iExtend(3)
-                        Case BottomCenter
+                        Case ZENDEZO.Enums._LegendPosition.BottomCenter
                             plot.Legend.Top += plot.Meta.iExtend(2)
-                        Case RightCenter
+                        Case ZENDEZO.Enums._LegendPosition.RightCenter
                             plot.Legend.Left += plot.Meta.iExtend(1)
-                        Case LeftCenter
+                        Case ZENDEZO.Enums._LegendPosition.LeftCenter
                             plot.Legend.Left -= plot.Meta.iExtend(0)
-                        Case TopLeft
+                        Case ZENDEZO.Enums._LegendPosition.TopLeft
                             plot.Legend.Left -= plot.Meta.iExtend(0)
                             plot.Legend.Top -= plot.Meta.iExtend(3)
-                        Case TopRight
+                        Case ZENDEZO.Enums._LegendPosition.TopRight
                             plot.Legend.Top -= plot.Meta.iExtend(3)
                             plot.Legend.Left += plot.Meta.iExtend(1)
-                        Case BottomLeft
+                        Case ZENDEZO.Enums._LegendPosition.BottomLeft
                             plot.Legend.Left -= plot.Meta.iExtend(0)
                             plot.Legend.Top += plot.Meta.iExtend(2)
-                        Case BottomRight
+                        Case ZENDEZO.Enums._LegendPosition.BottomRight
                             plot.Legend.Top += plot.Meta.iExtend(2)
                             plot.Legend.Left += plot.Meta.iExtend(1)
                     End Select
                 Case 0
                     Select Case plot.Legend.Position
-                        Case TopLeft, BottomLeft
+                        Case ZENDEZO.Enums._LegendPosition.TopLeft, ZENDEZO.Enums._LegendPosition.BottomLeft
                             plot.Legend.Left -= plot.Meta.iExtend(0)
-                        Case TopRight, BottomRight
+                        Case ZENDEZO.Enums._LegendPosition.TopRight, ZENDEZO.Enums._LegendPosition.BottomRight
                             plot.Legend.Left += plot.Meta.iExtend(1)
-                        Case LeftTop, RightTop
+                        Case ZENDEZO.Enums._LegendPosition.LeftTop, ZENDEZO.Enums._LegendPosition.RightTop
                             plot.Legend.Top -= plot.Meta.iExtend(3)
-                        Case LeftBottom, RightBottom
+                        Case ZENDEZO.Enums._LegendPosition.LeftBottom, ZENDEZO.Enums._LegendPosition.RightBottom
                             plot.Legend.Top += plot.Meta.iExtend(2)
                     End Select
             End Select
