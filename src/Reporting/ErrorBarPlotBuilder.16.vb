@@ -86,10 +86,10 @@ Namespace Reporting
                         Next
 
                         _boxPlotInput.SPL.Labels.LabelX = Sections2(0).Var(j).VarNam
-                        _boxPlotInput.SPL.Labels.LabelY = RegressionData2.Model2.VLab(RegressionData2.YPos)
+                        _boxPlotInput.SPL.Labels.LabelY = Options.Mdl.VLab(Options.YPos)
                         _boxPlotInput.SPL.Labels.XVar = _boxPlotInput.SPL.Labels.LabelX
                         _boxPlotInput.SPL.Labels.YVar = _boxPlotInput.SPL.Labels.LabelY
-                        _boxPlotInput.SPL.Labels.LabelT = StringTable.ReadString(917751) & RegressionData2.Model2.VLab(RegressionData2.YPos) & StringTable.ReadString(536190) & _boxPlotInput.SPL.Labels.LabelX
+                        _boxPlotInput.SPL.Labels.LabelT = StringTable.ReadString(917751) & Options.Mdl.VLab(Options.YPos) & StringTable.ReadString(536190) & _boxPlotInput.SPL.Labels.LabelX
                         _boxPlotInput.SPL.Labels.TextLabel1 = Sections2(0).Var(j).VarNam
                         ' The suffix is added only when there is more than one grouping variable.
                         _boxPlotInput.SPL.Labels.GroupLabel = StringTable.ReadString(931862) & If(Sections2(0).NumGroupVars > 1, StringTable.ReadString(306723), "")
@@ -101,10 +101,10 @@ Namespace Reporting
                                 _boxPlotInput.SPL.Labels.YErr = StringTable.ReadString(423047)
                                 _boxPlotInput.SPL.Labels.TextLabel2 = StringTable.ReadString(931719)
                             Case 2 '2=Auto
-                                _boxPlotInput.SPL.Labels.YErr = RegressionData2.ConfLevelStr & StringTable.ReadString(931752) & RegressionData2.ConfLevelStr & StringTable.ReadString(837558)
-                                _boxPlotInput.SPL.Labels.TextLabel2 = StringTable.ReadString(931765) & RegressionData2.ConfLevelStr & StringTable.ReadString(931782)
+                                _boxPlotInput.SPL.Labels.YErr = Options.ConfLevelStr & StringTable.ReadString(931752) & Options.ConfLevelStr & StringTable.ReadString(837558)
+                                _boxPlotInput.SPL.Labels.TextLabel2 = StringTable.ReadString(931765) & Options.ConfLevelStr & StringTable.ReadString(931782)
                         End Select
-                        _boxPlotInput.SPL.Labels.LoadVariableInfo(0, RegressionData2.Model2.Vars(RegressionData2.YPos).Var.VarNo, 0)
+                        _boxPlotInput.SPL.Labels.LoadVariableInfo(0, Options.Mdl.Vars(Options.YPos).Var.VarNo, 0)
                         _boxPlotInput.SPL.OutMsg = StringTable.ReadString(931827)
                     End If
 
@@ -226,11 +226,11 @@ Namespace Reporting
                                 ' since xIdx and gIdx select them.
                                 numParts = SeriesModule.SplitByAnyChar(Sections2(j).Var(m).VarNam, StringTable.ReadString(195739), parts)
                                 _boxPlotInput.SPL.Labels.LabelX = parts(xIdx)
-                                _boxPlotInput.SPL.Labels.LabelY = RegressionData2.Model2.VLab(RegressionData2.YPos)
+                                _boxPlotInput.SPL.Labels.LabelY = Options.Mdl.VLab(Options.YPos)
                                 _boxPlotInput.SPL.Labels.GroupLabel = parts(gIdx)
                                 _boxPlotInput.SPL.Labels.XVar = _boxPlotInput.SPL.Labels.LabelX
                                 _boxPlotInput.SPL.Labels.YVar = _boxPlotInput.SPL.Labels.LabelY
-                                _boxPlotInput.SPL.Labels.LabelT = StringTable.ReadString(917751) & RegressionData2.Model2.VLab(RegressionData2.YPos) & StringTable.ReadString(536190) & _boxPlotInput.SPL.Labels.LabelX & StringTable.ReadString(457931) & _boxPlotInput.SPL.Labels.GroupLabel
+                                _boxPlotInput.SPL.Labels.LabelT = StringTable.ReadString(917751) & Options.Mdl.VLab(Options.YPos) & StringTable.ReadString(536190) & _boxPlotInput.SPL.Labels.LabelX & StringTable.ReadString(457931) & _boxPlotInput.SPL.Labels.GroupLabel
                                 _boxPlotInput.SPL.Labels.TextLabel1 = Sections2(j).Var(m).VarNam
                                 Select Case _boxPlotInput.SPL.YErrorInputType
                                     Case 0 '0=None
@@ -239,15 +239,15 @@ Namespace Reporting
                                         _boxPlotInput.SPL.Labels.YErr = StringTable.ReadString(423047)
                                         _boxPlotInput.SPL.Labels.TextLabel2 = StringTable.ReadString(931719)
                                     Case 2 '2=Auto
-                                        _boxPlotInput.SPL.Labels.YErr = RegressionData2.ConfLevelStr & StringTable.ReadString(931752) & RegressionData2.ConfLevelStr & StringTable.ReadString(837558)
-                                        _boxPlotInput.SPL.Labels.TextLabel2 = StringTable.ReadString(931765) & RegressionData2.ConfLevelStr & StringTable.ReadString(931782)
+                                        _boxPlotInput.SPL.Labels.YErr = Options.ConfLevelStr & StringTable.ReadString(931752) & Options.ConfLevelStr & StringTable.ReadString(837558)
+                                        _boxPlotInput.SPL.Labels.TextLabel2 = StringTable.ReadString(931765) & Options.ConfLevelStr & StringTable.ReadString(931782)
                                 End Select
                                 ' The section index is shown only when NumNXVars is above zero.
                                 ' Otherwise CaptionLabel keeps whatever it held before.
-                                If RegressionData2.NumNXVars > 0 Then
+                                If Options.NumNXVars > 0 Then
                                     _boxPlotInput.SPL.Labels.CaptionLabel = FormatEquation(j, 2)
                                 End If
-                                _boxPlotInput.SPL.Labels.LoadVariableInfo(0, RegressionData2.Model2.Vars(RegressionData2.YPos).Var.VarNo, 0)
+                                _boxPlotInput.SPL.Labels.LoadVariableInfo(0, Options.Mdl.Vars(Options.YPos).Var.VarNo, 0)
                                 _boxPlotInput.SPL.OutMsg = StringTable.ReadString(931827)
                             End If
 
