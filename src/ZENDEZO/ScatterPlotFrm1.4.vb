@@ -44,38 +44,38 @@ Partial Public NotInheritable Class ScatterPlotFrm1
         ' result.
         Select Case PlotInput.ScatterParms.PlotSubType
             Case 3
-                _stringFieldC = A.ResourceStrings.ReadString(46208)
-                _stringFieldD = A.ResourceStrings.ReadString(46311)
+                _stringFieldC = StringTable.ReadString(46208)
+                _stringFieldD = StringTable.ReadString(46311)
             Case 5
-                _stringFieldC = A.ResourceStrings.ReadString(46441)
-                _stringFieldD = A.ResourceStrings.ReadString(46530)
+                _stringFieldC = StringTable.ReadString(46441)
+                _stringFieldD = StringTable.ReadString(46530)
             Case 2
-                _stringFieldC = A.ResourceStrings.ReadString(46208)
-                _stringFieldD = A.ResourceStrings.ReadString(46530)
+                _stringFieldC = StringTable.ReadString(46208)
+                _stringFieldD = StringTable.ReadString(46530)
             ' Sub-types 27 and 29 read the same pair as case 2.
             Case 27, 29
-                _stringFieldC = A.ResourceStrings.ReadString(46208)
-                _stringFieldD = A.ResourceStrings.ReadString(46530)
+                _stringFieldC = StringTable.ReadString(46208)
+                _stringFieldD = StringTable.ReadString(46530)
             Case 4
-                _stringFieldC = A.ResourceStrings.ReadString(46208)
-                _stringFieldD = A.ResourceStrings.ReadString(46657)
+                _stringFieldC = StringTable.ReadString(46208)
+                _stringFieldD = StringTable.ReadString(46657)
             Case 6
-                _stringFieldC = A.ResourceStrings.ReadString(46778)
-                _stringFieldD = A.ResourceStrings.ReadString(46530)
+                _stringFieldC = StringTable.ReadString(46778)
+                _stringFieldD = StringTable.ReadString(46530)
             Case 12
-                _stringFieldC = A.ResourceStrings.ReadString(46948)
-                _stringFieldD = A.ResourceStrings.ReadString(46981)
+                _stringFieldC = StringTable.ReadString(46948)
+                _stringFieldD = StringTable.ReadString(46981)
             ' Reads the same pair as case 12.
             Case 37
-                _stringFieldC = A.ResourceStrings.ReadString(46948)
-                _stringFieldD = A.ResourceStrings.ReadString(46981)
+                _stringFieldC = StringTable.ReadString(46948)
+                _stringFieldD = StringTable.ReadString(46981)
             Case 22
-                _stringFieldC = A.ResourceStrings.ReadString(356525)
-                _stringFieldD = A.ResourceStrings.ReadString(356616)
+                _stringFieldC = StringTable.ReadString(356525)
+                _stringFieldD = StringTable.ReadString(356616)
             ' Any sub-type not listed above lands here, so both fields are always assigned.
             Case Else
-                _stringFieldC = A.ResourceStrings.ReadString(47014)
-                _stringFieldD = A.ResourceStrings.ReadString(47146)
+                _stringFieldC = StringTable.ReadString(47014)
+                _stringFieldD = StringTable.ReadString(47146)
         End Select
     End Sub
 End Class
