@@ -122,25 +122,25 @@ Partial  _
             ' axes 2 and 3. Any other orientation value changes nothing.
             Select Case PlotData.Orientation
                 Case _PlotOrientation.HORZ
-                    Axis(0).Label.LayType = _LabelType.Horizontal
-                    Axis(1).Label.LayType = _LabelType.Horizontal
-                    Axis(3).Label.LayType = _LabelType.Vertical
-                    Axis(2).Label.LayType = _LabelType.Vertical
+                    Axis(0).Label.LayType = _VertHort.Horizontal
+                    Axis(1).Label.LayType = _VertHort.Horizontal
+                    Axis(3).Label.LayType = _VertHort.Vertical
+                    Axis(2).Label.LayType = _VertHort.Vertical
 
-                    Axis(0).Ref.Label.LayType = _LabelType.Horizontal
-                    Axis(1).Ref.Label.LayType = _LabelType.Horizontal
-                    Axis(3).Ref.Label.LayType = _LabelType.Vertical
-                    Axis(2).Ref.Label.LayType = _LabelType.Vertical
+                    Axis(0).Ref.Label.LayType = _VertHort.Horizontal
+                    Axis(1).Ref.Label.LayType = _VertHort.Horizontal
+                    Axis(3).Ref.Label.LayType = _VertHort.Vertical
+                    Axis(2).Ref.Label.LayType = _VertHort.Vertical
                 Case _PlotOrientation.VERT
-                    Axis(0).Label.LayType = _LabelType.Vertical
-                    Axis(1).Label.LayType = _LabelType.Vertical
-                    Axis(3).Label.LayType = _LabelType.Horizontal
-                    Axis(2).Label.LayType = _LabelType.Horizontal
+                    Axis(0).Label.LayType = _VertHort.Vertical
+                    Axis(1).Label.LayType = _VertHort.Vertical
+                    Axis(3).Label.LayType = _VertHort.Horizontal
+                    Axis(2).Label.LayType = _VertHort.Horizontal
 
-                    Axis(0).Ref.Label.LayType = _LabelType.Vertical
-                    Axis(1).Ref.Label.LayType = _LabelType.Vertical
-                    Axis(3).Ref.Label.LayType = _LabelType.Horizontal
-                    Axis(2).Ref.Label.LayType = _LabelType.Horizontal
+                    Axis(0).Ref.Label.LayType = _VertHort.Vertical
+                    Axis(1).Ref.Label.LayType = _VertHort.Vertical
+                    Axis(3).Ref.Label.LayType = _VertHort.Horizontal
+                    Axis(2).Ref.Label.LayType = _VertHort.Horizontal
             End Select
         End Sub
 
