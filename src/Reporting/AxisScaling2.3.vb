@@ -715,7 +715,7 @@ Partial Module AxisScaling2
 
 
                                 Select Case Plt.GL.Location
-                                    Case eGradientLegendLocation.Left, eGradientLegendLocation.Right
+                                    Case ZENDEZO.Enums._GradientLegendLocation.Left, ZENDEZO.Enums._GradientLegendLocation.Right
 
                                         ' The bar uses HeatmapFill and HeatmapTransparency, so its
                                         ' colours match the cells. Angle 90 runs the gradient
@@ -724,18 +724,18 @@ Partial Module AxisScaling2
 
                                         brush.Angle = 90
                                         brush.IsColorBar = False
-                                        brush.BrushType = eBrushType.Gradient
+                                        brush.BrushType = ZENDEZO.Enums._BrushTypes.Gradient
 
 
                                         AxisHelper.FillRectangle(Plt.HeatmapTransparency, brush, Plt.GL.Left, Plt.GL.Left + Plt.GL.Width, ScY2, ScY, g)
                                         If Plt.GL.ShowFrame Then AxisHelper.DrawBoxOutline(Plt.GL.Line, Plt.GL.Left, Plt.GL.Left + Plt.GL.Width, ScY2, ScY, g)
 
-                                    Case eGradientLegendLocation.Bottom, eGradientLegendLocation.Top
+                                    Case ZENDEZO.Enums._GradientLegendLocation.Bottom, ZENDEZO.Enums._GradientLegendLocation.Top
 
                                         brushH.Gradient = DirectCast(Plt.HeatmapFill.Clone, GradientStructure)
                                         brushH.Angle = 0
                                         brushH.IsColorBar = False
-                                        brushH.BrushType = eBrushType.Gradient
+                                        brushH.BrushType = ZENDEZO.Enums._BrushTypes.Gradient
                                         AxisHelper.FillRectangle(Plt.HeatmapTransparency, brushH, ScX, ScX2, Plt.GL.Top, Plt.GL.Top + Plt.GL.Width, g)
                                         If Plt.GL.ShowFrame Then AxisHelper.DrawBoxOutline(Plt.GL.Line, ScX, ScX2, Plt.GL.Top, Plt.GL.Top + Plt.GL.Width, g)
                                 End Select
@@ -747,7 +747,7 @@ Partial Module AxisScaling2
                                     For I As Int32 = 1 To Plt.GL.NumGradientLabels
                                         Plt.GL.Label.Text = Plt.GL.GradientLabels(I)
                                         Select Case Plt.GL.Location
-                                            Case eGradientLegendLocation.Right
+                                            Case ZENDEZO.Enums._GradientLegendLocation.Right
                                                 If Plt.GL.LabelLocation = eGradientLegendLabelLocation.Inside Then
                                                     ' On the right, inside labels use alignment 0 and
                                                     ' outside labels use 2. The left side is the
@@ -757,7 +757,7 @@ Partial Module AxisScaling2
                                                     Plt.GL.Label.HortAlign(0) = 2
                                                 End If
 
-                                            Case eGradientLegendLocation.Left
+                                            Case ZENDEZO.Enums._GradientLegendLocation.Left
 
                                                 If Plt.GL.LabelLocation = eGradientLegendLabelLocation.Inside Then
                                                     Plt.GL.Label.HortAlign(0) = 2
@@ -765,7 +765,7 @@ Partial Module AxisScaling2
                                                     Plt.GL.Label.HortAlign(0) = 0
                                                 End If
 
-                                            Case eGradientLegendLocation.Top, eGradientLegendLocation.Bottom
+                                            Case ZENDEZO.Enums._GradientLegendLocation.Top, ZENDEZO.Enums._GradientLegendLocation.Bottom
                                                 Plt.GL.Label.HortAlign(0) = 1
 
                                         End Select
@@ -781,7 +781,7 @@ Partial Module AxisScaling2
                                         If MN2 = 0 Then MN2 = 1
                                         Dim Frac As Double = (Plt.GL.GradientLabelValues(I) - Mx) / MN2
                                         Select Case Plt.GL.Location
-                                            Case eGradientLegendLocation.Right
+                                            Case ZENDEZO.Enums._GradientLegendLocation.Right
                                                 ' Frac 0 lands at ScY (BoxYH) and Frac 1 at ScY2
                                                 ' (BoxYL). Example: ScY 400, ScY2 100 and Frac 0.75
                                                 ' give 175.
@@ -796,7 +796,7 @@ Partial Module AxisScaling2
 
                                                 End Select
                                                 PlotFormFactory.DrawTextLine(Plt.GL.Label, Plt.GL.LabelMaxLength, Plt.GL.LabelMaxHeight, Sc2, scx3, 1, g)
-                                            Case eGradientLegendLocation.Left
+                                            Case ZENDEZO.Enums._GradientLegendLocation.Left
 
                                                 Dim scx3 As Int32 = CInt(ScY + Frac * CInt(ScY2 - ScY))
                                                 Dim Sc2 As Int32 = Plt.GL.LabelLeft
@@ -812,7 +812,7 @@ Partial Module AxisScaling2
                                                 End Select
                                                 PlotFormFactory.DrawTextLine(Plt.GL.Label, Plt.GL.LabelMaxLength, Plt.GL.LabelMaxHeight, Sc2, scx3, 1, g)
 
-                                            Case eGradientLegendLocation.Top
+                                            Case ZENDEZO.Enums._GradientLegendLocation.Top
                                                 Dim ScxLo As Int32 = SpecialFunctions.CountCombinations(ScX, ScX2)
                                                 Dim ScxHi As Int32 = SpecialFunctions.Add(ScX, ScX2)
                                                 Dim SCX3 As Int32 = CInt(ScxLo + Frac * CInt(ScxHi - ScxLo))
@@ -842,7 +842,7 @@ Partial Module AxisScaling2
                                                 PlotFormFactory.DrawTextLine(Plt.GL.Label, Plt.GL.LabelMaxLength, Plt.GL.LabelMaxHeight, SCX3, Sc2, 1, g)
 
                                                 Continue For
-                                            Case eGradientLegendLocation.Bottom
+                                            Case ZENDEZO.Enums._GradientLegendLocation.Bottom
 
                                                 Dim ScxLo As Int32 = SpecialFunctions.CountCombinations(ScX, ScX2)
                                                 Dim ScxHi As Int32 = SpecialFunctions.Add(ScX, ScX2)
@@ -871,7 +871,7 @@ Partial Module AxisScaling2
                                 End If
                                 If Plt.GL.ShowTitle Then
                                     Select Case Plt.GL.Location
-                                        Case eGradientLegendLocation.Right
+                                        Case ZENDEZO.Enums._GradientLegendLocation.Right
                                             ' TitleOrientation 1 sets Rotation 2; any other value
                                             ' sets 0.
                                             If Plt.GL.TitleOrientation = 1 Then
@@ -886,7 +886,7 @@ Partial Module AxisScaling2
                                             If Plt.GL.TitleLocation = eGradientLegendTitleLocation.Inside Then RowL = RowL - Plt.GL.MarginInside
 
                                             PlotRenderer3.DrawTextLine(RowL, ColB, ColL, 0, Plt.GL.Title, g)
-                                        Case eGradientLegendLocation.Left
+                                        Case ZENDEZO.Enums._GradientLegendLocation.Left
                                             If Plt.GL.TitleOrientation = 1 Then
                                                 Plt.GL.Title.Rotation(0) = 2
                                             Else
@@ -906,7 +906,7 @@ Partial Module AxisScaling2
                                                 RowL = RowL - Plt.GL.MarginOutside
                                             End If
                                             PlotRenderer3.DrawTextLine(RowL, ColB, ColL, 0, Plt.GL.Title, g)
-                                        Case eGradientLegendLocation.Top
+                                        Case ZENDEZO.Enums._GradientLegendLocation.Top
                                             ' Top and Bottom titles are placed the same way,
                                             ' offset by TitleLeft.
                                             Dim XX2 As Int32 = SpecialFunctions.CountCombinations(ScX, ScX2)
@@ -917,7 +917,7 @@ Partial Module AxisScaling2
                                             PlotRenderer3.DrawTextLineOffset(XX2, YY2, XX3, YY3, RowL, 3, Plt.GL.Title, g)
 
 
-                                        Case eGradientLegendLocation.Bottom
+                                        Case ZENDEZO.Enums._GradientLegendLocation.Bottom
 
                                             Dim XX2 As Int32 = SpecialFunctions.CountCombinations(ScX, ScX2)
                                             Dim YY2 As Int32 = SpecialFunctions.Add(ScX, ScX2)
