@@ -2863,6 +2863,11 @@ Public Module Enums
         One = 1
         Group = 100
     End Enum
+    ''' <summary>Group numbers of a two-group plot: the first and the second group.</summary>
+    Enum _Z3Type
+        One = 1
+        Two = 2
+    End Enum
     Enum _OutLine1
         ''' <summary>
         ''' Search is 0 here and in _OutLineTop, but Favorites, Recent and AllProcs are 30 to 32

@@ -58,6 +58,13 @@ Partial Public NotInheritable Class SurviveFrm
         Next
 
     End Sub
+
+    ''' <summary>
+    ''' The number shown in input box index of _textBoxes; a blank box reads as 0.
+    ''' </summary>
+    Private Function GetValue(ByVal index As Integer) As Double
+        Return SpecialFunctions.ToDouble2(_textBoxes(index).Text)
+    End Function
 	
 	Private Sub InitPar(ByVal Cat As Integer)
 
