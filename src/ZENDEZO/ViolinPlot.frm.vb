@@ -16,58 +16,58 @@ Partial Public NotInheritable Class ViolinPlotFrm
          Dim savedDepth As Object
 
          Select Case CType(eventSender, System.Windows.Forms.ComboBox).Name
-            Case GetDropDownDensitySmoothType().Name
-               _violinPlot.Density.SmoothMethod = GetDropDownDensitySmoothType().SelectedIndex
-            Case GetDropDownDensityShape().Name
-               _violinPlot.Density.Shape = GetDropDownDensityShape().SelectedIndex
-            Case GetComboBox56().Name
-               _violinPlot.HP.Shape = GetComboBox56().SelectedIndex
-            Case GetComboBox96().Name
-               _violinPlot.Legend.VLabColorSource = GetComboBox96().SelectedIndex
-            Case GetComboBox14().Name
-               _violinPlot.Legend.VLabWidthSource = GetComboBox14().SelectedIndex
+            Case DropDownDensitySmoothType.Name
+               _violinPlot.Density.SmoothMethod = DropDownDensitySmoothType.SelectedIndex
+            Case DropDownDensityShape.Name
+               _violinPlot.Density.Shape = DropDownDensityShape.SelectedIndex
+            Case ComboBox56.Name
+               _violinPlot.HP.Shape = ComboBox56.SelectedIndex
+            Case ComboBox96.Name
+               _violinPlot.Legend.VLabColorSource = ComboBox96.SelectedIndex
+            Case ComboBox14.Name
+               _violinPlot.Legend.VLabWidthSource = ComboBox14.SelectedIndex
                ' A width source of 0 disables the panel of width settings, and any other source
                ' enables it.
                If _violinPlot.Legend.VLabWidthSource = 0 Then
-                  GetPanel88().Enabled = False
+                  Panel88.Enabled = False
                Else
-                  GetPanel88().Enabled = True
+                  Panel88.Enabled = True
                End If
-            Case GetComboBox108().Name
-               _violinPlot.Legend.SLabColorSource = GetComboBox108().SelectedIndex
-            Case GetGroupComboBox().Name
-               _violinPlot.Legend.ActiveOnlyIfMultiGroups = GetGroupComboBox().SelectedIndex
-            Case get_MethodComboBox().Name
+            Case ComboBox108.Name
+               _violinPlot.Legend.SLabColorSource = ComboBox108.SelectedIndex
+            Case GroupComboBox.Name
+               _violinPlot.Legend.ActiveOnlyIfMultiGroups = GroupComboBox.SelectedIndex
+            Case MethodComboBox.Name
                ' The list box index is shifted by one into _bpLabIndexMap, so the first group
                ' (index 0) reads _bpLabIndexMap(1). With nothing selected, SelectedIndex is -1 and
                ' entry 0 is read.
-               symbolLabIndex = _bpLabIndexMap(get_GroupsListBox().SelectedIndex + 1)
-               _violinPlot.LegendBP.Lab(symbolLabIndex).ShowSymbols = get_MethodComboBox().SelectedIndex
-            Case get_ColorComboBox().Name
-               orderLabIndex = _bpLabIndexMap(get_GroupsListBox().SelectedIndex + 1)
-               _violinPlot.LegendBP.Lab(orderLabIndex).LabelOrder = get_ColorComboBox().SelectedIndex
-            Case GetComboBox03().Name
-               _violinPlot.Legend.EntryDirection = GetComboBox03().SelectedIndex
-            Case GetComboBox02().Name
-               _violinPlot.Legend.NumColumns = GetComboBox02().SelectedIndex
-            Case GetComboBox12().Name
-               _violinPlot.Legend.TLabColorSource = GetComboBox12().SelectedIndex
-            Case get_PaletteComboBox().Name
-               _violinPlot.LegendBP.LabColorSource = get_PaletteComboBox().SelectedIndex
-            Case get_ScaleComboBox().Name
-               _violinPlot.LegendBP.DisplayAs = get_ScaleComboBox().SelectedIndex
-            Case GetComboBoxSlot52().Name
-               _violinPlot.Legend.TLabWidthSource = GetComboBoxSlot52().SelectedIndex
+               symbolLabIndex = _bpLabIndexMap(GroupsListBox.SelectedIndex + 1)
+               _violinPlot.LegendBP.Lab(symbolLabIndex).ShowSymbols = MethodComboBox.SelectedIndex
+            Case ColorComboBox.Name
+               orderLabIndex = _bpLabIndexMap(GroupsListBox.SelectedIndex + 1)
+               _violinPlot.LegendBP.Lab(orderLabIndex).LabelOrder = ColorComboBox.SelectedIndex
+            Case ComboBox03.Name
+               _violinPlot.Legend.EntryDirection = ComboBox03.SelectedIndex
+            Case ComboBox02.Name
+               _violinPlot.Legend.NumColumns = ComboBox02.SelectedIndex
+            Case ComboBox12.Name
+               _violinPlot.Legend.TLabColorSource = ComboBox12.SelectedIndex
+            Case PaletteComboBox.Name
+               _violinPlot.LegendBP.LabColorSource = PaletteComboBox.SelectedIndex
+            Case ScaleComboBox.Name
+               _violinPlot.LegendBP.DisplayAs = ScaleComboBox.SelectedIndex
+            Case ComboBoxSlot52.Name
+               _violinPlot.Legend.TLabWidthSource = ComboBoxSlot52.SelectedIndex
                If _violinPlot.Legend.TLabWidthSource = 0 Then
-                  GetPanelSlot46().Enabled = False
+                  PanelSlot46.Enabled = False
                Else
-                  GetPanelSlot46().Enabled = True
+                  PanelSlot46.Enabled = True
                End If
-            Case GetComboBox82().Name
-               _violinPlot.Legend.GLabColorSource = GetComboBox82().SelectedIndex
-            Case GetComboBox47().Name
-               _violinPlot.Legend.GLabUseActualSymSize = GetComboBox47().SelectedIndex
-            Case GetComboBox49().Name
+            Case ComboBox82.Name
+               _violinPlot.Legend.GLabColorSource = ComboBox82.SelectedIndex
+            Case ComboBox47.Name
+               _violinPlot.Legend.GLabUseActualSymSize = ComboBox47.SelectedIndex
+            Case ComboBox49.Name
                ' For PlotKind.Second, the drop-down order differs from the stored
                ' GLabSymDisplayType codes, so each entry is remapped. An index outside the listed
                ' cases leaves the stored value unchanged.
@@ -78,7 +78,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                         ' inputs offer nine, with codes 0 to 8. For example, entry 3 stores 1 here
                         ' but 7 in the branch below.
                         Case Enums._ProcDataInputType.Summary, Enums._ProcDataInputType.MeansPlot, Enums._ProcDataInputType.DiffsPlot, Enums._ProcDataInputType.DiffsPlot1
-                           Select Case GetComboBox49().SelectedIndex
+                           Select Case ComboBox49.SelectedIndex
                               Case 0
                                  _violinPlot.Legend.GLabSymDisplayType = 0
                               Case 1
@@ -95,7 +95,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                                  _violinPlot.Legend.GLabSymDisplayType = 2
                            End Select
                         Case Else
-                           Select Case GetComboBox49().SelectedIndex
+                           Select Case ComboBox49.SelectedIndex
                               Case 0
                                  _violinPlot.Legend.GLabSymDisplayType = 0
                               Case 1
@@ -118,66 +118,66 @@ Partial Public NotInheritable Class ViolinPlotFrm
                      End Select
                   ' Other plot types store the drop-down index unchanged.
                   Case Else
-                     _violinPlot.Legend.GLabSymDisplayType = GetComboBox49().SelectedIndex
+                     _violinPlot.Legend.GLabSymDisplayType = ComboBox49.SelectedIndex
                End Select
-            Case GetComboBox55().Name
-               _violinPlot.Legend.SLabUseActualSymSize = GetComboBox55().SelectedIndex
-            Case GetComboBox532().Name
-               _violinPlot.Legend.SLabDisplayAsSquares = GetComboBox532().SelectedIndex
-            Case GetComboBox45().Name
-               _violinPlot.Legend.VertSpacingType = GetComboBox45().SelectedIndex
-            Case GetComboBoxControl2().Name
+            Case ComboBox55.Name
+               _violinPlot.Legend.SLabUseActualSymSize = ComboBox55.SelectedIndex
+            Case ComboBox532.Name
+               _violinPlot.Legend.SLabDisplayAsSquares = ComboBox532.SelectedIndex
+            Case ComboBox45.Name
+               _violinPlot.Legend.VertSpacingType = ComboBox45.SelectedIndex
+            Case ComboBoxControl2.Name
                ' Both axes share one log base, so axis 1 always mirrors axis 0.
-               _violinPlot.Axis(0).LogBaseId = GetComboBoxControl2().SelectedIndex
+               _violinPlot.Axis(0).LogBaseId = ComboBoxControl2.SelectedIndex
                _violinPlot.Axis(1).LogBaseId = _violinPlot.Axis(0).LogBaseId
-            Case GetComboBoxControl3().Name
+            Case ComboBoxControl3.Name
                ' Both axes also share one log format.
-               _violinPlot.Axis(0).LogFormat = GetComboBoxControl3().SelectedIndex
+               _violinPlot.Axis(0).LogFormat = ComboBoxControl3.SelectedIndex
                _violinPlot.Axis(1).LogFormat = _violinPlot.Axis(0).LogFormat
-            Case GetComboBoxControl1().Name
+            Case ComboBoxControl1.Name
                ApplyAxisScale(1)
-            Case GetComboBoxControl152().Name
-               _violinPlot.PTile.Seg(1).Shape = GetComboBoxControl152().SelectedIndex
-            Case GetComboBoxControl42().Name
-               _violinPlot.PTile.Seg(2).Shape = GetComboBoxControl42().SelectedIndex
-            Case GetComboBox8().Name
-               _violinPlot.PTile.Seg(3).Shape = GetComboBox8().SelectedIndex
-            Case GetComboBox7().Name
-               _violinPlot.PTile.Seg(4).Shape = GetComboBox7().SelectedIndex
-            Case GetComboBox63().Name
-               _violinPlot.PTile.Seg(5).Shape = GetComboBox63().SelectedIndex
-            Case GetComboBox52().Name
-               _violinPlot.PTile.Seg(6).Shape = GetComboBox52().SelectedIndex
-            Case GetComboBox43().Name
-               _violinPlot.PTile.Seg(7).Shape = GetComboBox43().SelectedIndex
-            Case GetComboBox33().Name
-               _violinPlot.PTile.Seg(8).Shape = GetComboBox33().SelectedIndex
-            Case GetComboBox23().Name
-               _violinPlot.PTile.Seg(9).Shape = GetComboBox23().SelectedIndex
-            Case GetComboBox13().Name
-               _violinPlot.PTile.Seg(10).Shape = GetComboBox13().SelectedIndex
-            Case GetComboBox6().Name
-               _violinPlot.PTile.Seg(11).Shape = GetComboBox6().SelectedIndex
-            Case GetComboBox5().Name
-               _violinPlot.PTile.Seg(12).Shape = GetComboBox5().SelectedIndex
-            Case GetComboBox42().Name
-               _violinPlot.PTile.Seg(13).Shape = GetComboBox42().SelectedIndex
-            Case GetComboBox3().Name
-               _violinPlot.PTile.Seg(14).Shape = GetComboBox3().SelectedIndex
-            Case GetComboBox2().Name
-               _violinPlot.PTile.Seg(15).Shape = GetComboBox2().SelectedIndex
-            Case GetComboBox32().Name
-               _violinPlot.ErrBar.CenterType = GetComboBox32().SelectedIndex
+            Case ComboBoxControl152.Name
+               _violinPlot.PTile.Seg(1).Shape = ComboBoxControl152.SelectedIndex
+            Case ComboBoxControl42.Name
+               _violinPlot.PTile.Seg(2).Shape = ComboBoxControl42.SelectedIndex
+            Case ComboBox8.Name
+               _violinPlot.PTile.Seg(3).Shape = ComboBox8.SelectedIndex
+            Case ComboBox7.Name
+               _violinPlot.PTile.Seg(4).Shape = ComboBox7.SelectedIndex
+            Case ComboBox63.Name
+               _violinPlot.PTile.Seg(5).Shape = ComboBox63.SelectedIndex
+            Case ComboBox52.Name
+               _violinPlot.PTile.Seg(6).Shape = ComboBox52.SelectedIndex
+            Case ComboBox43.Name
+               _violinPlot.PTile.Seg(7).Shape = ComboBox43.SelectedIndex
+            Case ComboBox33.Name
+               _violinPlot.PTile.Seg(8).Shape = ComboBox33.SelectedIndex
+            Case ComboBox23.Name
+               _violinPlot.PTile.Seg(9).Shape = ComboBox23.SelectedIndex
+            Case ComboBox13.Name
+               _violinPlot.PTile.Seg(10).Shape = ComboBox13.SelectedIndex
+            Case ComboBox6.Name
+               _violinPlot.PTile.Seg(11).Shape = ComboBox6.SelectedIndex
+            Case ComboBox5.Name
+               _violinPlot.PTile.Seg(12).Shape = ComboBox5.SelectedIndex
+            Case ComboBox42.Name
+               _violinPlot.PTile.Seg(13).Shape = ComboBox42.SelectedIndex
+            Case ComboBox3.Name
+               _violinPlot.PTile.Seg(14).Shape = ComboBox3.SelectedIndex
+            Case ComboBox2.Name
+               _violinPlot.PTile.Seg(15).Shape = ComboBox2.SelectedIndex
+            Case ComboBox32.Name
+               _violinPlot.ErrBar.CenterType = ComboBox32.SelectedIndex
                ' ArrangeErrorBarControls runs only when _errorBarDepth is 0. While settings are
                ' being loaded into the controls, the depth is 1 and per-control rearranging is
                ' skipped.
                If _errorBarDepth = 0 Then
                   ArrangeErrorBarControls()
                End If
-            Case GetComboBoxControl27().Name
-               _violinPlot.ErrBar.LineDirection = GetComboBoxControl27().SelectedIndex
-            Case GetComboBoxControl28().Name
-               _violinPlot.ErrBar.ErrorBarType = GetComboBoxControl28().SelectedIndex
+            Case ComboBoxControl27.Name
+               _violinPlot.ErrBar.LineDirection = ComboBoxControl27.SelectedIndex
+            Case ComboBoxControl28.Name
+               _violinPlot.ErrBar.ErrorBarType = ComboBoxControl28.SelectedIndex
                ' Only with center type 0 does the error bar type pick the median entry: type 3
                ' selects entry 0 and type 4 selects entry 1 in GetComboBox62. The depth of 1 set
                ' here makes any re-entry of this handler skip ArrangeErrorBarControls. The
@@ -187,25 +187,25 @@ Partial Public NotInheritable Class ViolinPlotFrm
                   _errorBarDepth = 1
                   Select Case _violinPlot.ErrBar.ErrorBarType
                      Case 3
-                        GetComboBox62().SelectedIndex = 0
+                        ComboBox62.SelectedIndex = 0
                         _errorBarDepth = CInt(savedDepth)
                      Case 4
-                        GetComboBox62().SelectedIndex = 1
+                        ComboBox62.SelectedIndex = 1
                   End Select
                   _errorBarDepth = CInt(savedDepth)
                End If
                If _errorBarDepth = 0 Then
                   ArrangeErrorBarControls()
                End If
-            Case GetComboBox62().Name
-               _violinPlot.ErrBar.ErrorBarTypeMedian = GetComboBox62().SelectedIndex
+            Case ComboBox62.Name
+               _violinPlot.ErrBar.ErrorBarTypeMedian = ComboBox62.SelectedIndex
                If _errorBarDepth = 0 Then
                   ArrangeErrorBarControls()
                End If
-            Case GetComboBox36().Name
-               _violinPlot.HP.BinUnitType = GetComboBox36().SelectedIndex
-            Case GetComboBox1().Name
-               _violinPlot.DataLabelPosition = GetComboBox1().SelectedIndex
+            Case ComboBox36.Name
+               _violinPlot.HP.BinUnitType = ComboBox36.SelectedIndex
+            Case ComboBox1.Name
+               _violinPlot.DataLabelPosition = ComboBox1.SelectedIndex
          End Select
 
          ' Every handled change redraws the plot, even when the sender matched no case.
