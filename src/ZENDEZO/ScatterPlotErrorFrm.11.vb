@@ -153,9 +153,9 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                     ' stored value unchanged.
                     Select Case ScatterPlotIn.ScatterParms.ProcDataInputType
                         Case 4
-                            _scatterPlot.Legend.GLabSymDisplayType = CType(GetComboBoxControl52(), ComboBox).SelectedIndex
+                            _scatterPlot.Legend.GLabSymDisplayType = CType(ComboBoxControl52, ComboBox).SelectedIndex
                         Case Else
-                            Select Case CType(GetComboBoxControl52(), ComboBox).SelectedIndex
+                            Select Case CType(ComboBoxControl52, ComboBox).SelectedIndex
                                 Case 0
                                     _scatterPlot.Legend.GLabSymDisplayType = 0
                                 Case 1
