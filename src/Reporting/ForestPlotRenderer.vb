@@ -55,25 +55,25 @@ Partial Module ForestPlotRenderer
         Select Case plot.PlotData.Orientation
             ' Horizontal shows labels on axes 0 and 1 and hides them on 2 and 3. Each axis's Ref
             ' label always follows that axis.
-            Case ForestOrientation.Horizontal
-                plot.Axis(0).Label.LayType = AxisLayoutType.Single
-                plot.Axis(1).Label.LayType = AxisLayoutType.Single
-                plot.Axis(3).Label.LayType = AxisLayoutType.None
-                plot.Axis(2).Label.LayType = AxisLayoutType.None
-                plot.Axis(0).Ref.Label.LayType = AxisLayoutType.Single
-                plot.Axis(1).Ref.Label.LayType = AxisLayoutType.Single
-                plot.Axis(3).Ref.Label.LayType = AxisLayoutType.None
-                plot.Axis(2).Ref.Label.LayType = AxisLayoutType.None
+            Case _VertHort.Horizontal
+                plot.Axis(0).Label.LayType = _VertHort.Horizontal
+                plot.Axis(1).Label.LayType = _VertHort.Horizontal
+                plot.Axis(3).Label.LayType = _VertHort.Vertical
+                plot.Axis(2).Label.LayType = _VertHort.Vertical
+                plot.Axis(0).Ref.Label.LayType = _VertHort.Horizontal
+                plot.Axis(1).Ref.Label.LayType = _VertHort.Horizontal
+                plot.Axis(3).Ref.Label.LayType = _VertHort.Vertical
+                plot.Axis(2).Ref.Label.LayType = _VertHort.Vertical
 
-            Case ForestOrientation.Vertical
-                plot.Axis(0).Label.LayType = AxisLayoutType.None
-                plot.Axis(1).Label.LayType = AxisLayoutType.None
-                plot.Axis(3).Label.LayType = AxisLayoutType.Single
-                plot.Axis(2).Label.LayType = AxisLayoutType.Single
-                plot.Axis(0).Ref.Label.LayType = AxisLayoutType.None
-                plot.Axis(1).Ref.Label.LayType = AxisLayoutType.None
-                plot.Axis(3).Ref.Label.LayType = AxisLayoutType.Single
-                plot.Axis(2).Ref.Label.LayType = AxisLayoutType.Single
+            Case _VertHort.Vertical
+                plot.Axis(0).Label.LayType = _VertHort.Vertical
+                plot.Axis(1).Label.LayType = _VertHort.Vertical
+                plot.Axis(3).Label.LayType = _VertHort.Horizontal
+                plot.Axis(2).Label.LayType = _VertHort.Horizontal
+                plot.Axis(0).Ref.Label.LayType = _VertHort.Vertical
+                plot.Axis(1).Ref.Label.LayType = _VertHort.Vertical
+                plot.Axis(3).Ref.Label.LayType = _VertHort.Horizontal
+                plot.Axis(2).Ref.Label.LayType = _VertHort.Horizontal
         End Select
 
     End Sub
