@@ -184,33 +184,33 @@ Partial Public NotInheritable Class MetaDisplay3DFrm
             Case Enums._FormType.ScatterPlot3DFrm
                 ' LoadLayoutFlag is 1 only while UpdateGraph runs and is set back to 0 right after
                 ' it.
-                ScatterPlot3DForm.ChartData.Layout3D = CurrentView.Clone()
-                ScatterPlot3DForm.LoadLayoutFlag = 1
-                ScatterPlot3DForm.UpdateGraph()
-                ScatterPlot3DForm.LoadLayoutFlag = 0
+                My.Forms.ScatterPlot3DFrm.ChartData.Layout3D = CurrentView.Clone()
+                My.Forms.ScatterPlot3DFrm.LoadLayoutFlag = 1
+                My.Forms.ScatterPlot3DFrm.UpdateGraph()
+                My.Forms.ScatterPlot3DFrm.LoadLayoutFlag = 0
 
                 ' The projection is applied after UpdateGraph, so it acts on the chart as it was
                 ' just rebuilt.
-                ChartBuilder.ApplyProjectionSettings(CurrentView, _isAutoSpinning, ScatterPlot3DForm.ChartView.Charts(0))
-                ScatterPlot3DForm.ChartView.Refresh()
+                ChartBuilder.ApplyProjectionSettings(CurrentView, _isAutoSpinning, My.Forms.ScatterPlot3DFrm.ChartView.Charts(0))
+                My.Forms.ScatterPlot3DFrm.ChartView.Refresh()
 
             Case Enums._FormType.SurfacePlot3DFrm
-                SurfacePlot3DForm.ChartData.Layout3D = CurrentView.Clone()
-                SurfacePlot3DForm.LoadLayoutFlag = 1
-                SurfacePlot3DForm.UpdateGraph()
-                SurfacePlot3DForm.LoadLayoutFlag = 0
+                My.Forms.SurfacePlot3DFrm.ChartData.Layout3D = CurrentView.Clone()
+                My.Forms.SurfacePlot3DFrm.LoadLayoutFlag = 1
+                My.Forms.SurfacePlot3DFrm.UpdateGraph()
+                My.Forms.SurfacePlot3DFrm.LoadLayoutFlag = 0
 
-                ChartBuilder.ApplyProjectionSettings(CurrentView, _isAutoSpinning, SurfacePlot3DForm.ChartView.Charts(0))
-                SurfacePlot3DForm.ChartView.Refresh()
+                ChartBuilder.ApplyProjectionSettings(CurrentView, _isAutoSpinning, My.Forms.SurfacePlot3DFrm.ChartView.Charts(0))
+                My.Forms.SurfacePlot3DFrm.ChartView.Refresh()
 
             Case Enums._FormType.BarChart3DFrm1, Enums._FormType.BarChart3DFrm2
-                BarChart3DForm.ChartData.Layout3D = CurrentView.Clone()
-                BarChart3DForm.LoadLayoutFlag = 1
-                BarChart3DForm.UpdateGraph()
-                BarChart3DForm.LoadLayoutFlag = 0
+                My.Forms.BarChart3DFrm.ChartData.Layout3D = CurrentView.Clone()
+                My.Forms.BarChart3DFrm.LoadLayoutFlag = 1
+                My.Forms.BarChart3DFrm.UpdateGraph()
+                My.Forms.BarChart3DFrm.LoadLayoutFlag = 0
 
-                ChartBuilder.ApplyProjectionSettings(CurrentView, _isAutoSpinning, BarChart3DForm.ChartView.Charts(0))
-                BarChart3DForm.ChartView.Refresh()
+                ChartBuilder.ApplyProjectionSettings(CurrentView, _isAutoSpinning, My.Forms.BarChart3DFrm.ChartView.Charts(0))
+                My.Forms.BarChart3DFrm.ChartView.Refresh()
         End Select
     End Sub
 
