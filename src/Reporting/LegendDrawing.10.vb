@@ -121,7 +121,7 @@ Partial  _
             ' Axis needs at least four entries. Axes 0 and 1 always get the opposite layout from
             ' axes 2 and 3. Any other orientation value changes nothing.
             Select Case PlotData.Orientation
-                Case _PlotOrientation.HORZ
+                Case _VertHort.Horizontal
                     Axis(0).Label.LayType = _VertHort.Horizontal
                     Axis(1).Label.LayType = _VertHort.Horizontal
                     Axis(3).Label.LayType = _VertHort.Vertical
@@ -131,7 +131,7 @@ Partial  _
                     Axis(1).Ref.Label.LayType = _VertHort.Horizontal
                     Axis(3).Ref.Label.LayType = _VertHort.Vertical
                     Axis(2).Ref.Label.LayType = _VertHort.Vertical
-                Case _PlotOrientation.VERT
+                Case _VertHort.Vertical
                     Axis(0).Label.LayType = _VertHort.Vertical
                     Axis(1).Label.LayType = _VertHort.Vertical
                     Axis(3).Label.LayType = _VertHort.Horizontal
