@@ -120,7 +120,7 @@ Namespace Reporting
                             End If
 
                             'Now make any modifications to coincide with the legend layout/size
-                            TxT.VertAlign(TxT.LayType) = VertPos.Left
+                            TxT.VertAlign(TxT.LayType) = ZENDEZO.Enums._VertAlign.Top
                             ' The row text is always this layer's own label text, whichever font
                             ' source was used.
                             TxT.Text = TemplateOption.Legend.TextLabels(k).TxT.Text
@@ -456,7 +456,7 @@ Namespace Reporting
                                             End If
 
                                             'Now make any modifications to coincide with the legend layout/size
-                                            TxT.VertAlign(TxT.LayType) = VertPos.Left
+                                            TxT.VertAlign(TxT.LayType) = ZENDEZO.Enums._VertAlign.Top
                                             'set the label text
                                             Select Case TemplateOption.Legend.TextLabels(k).LabelOrder
                                                 Case TextLabelOrder.VarParam
@@ -694,7 +694,7 @@ Namespace Reporting
                                             End If
 
                                             'Now make any modifications to coincide with the legend layout/size
-                                            TxT.VertAlign(TxT.LayType) = VertPos.Left
+                                            TxT.VertAlign(TxT.LayType) = ZENDEZO.Enums._VertAlign.Top
                                             'set the label text
                                             Select Case TemplateOption.Legend.TextLabels(k).LabelOrder
                                                 Case TextLabelOrder.VarParam

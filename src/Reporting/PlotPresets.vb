@@ -2522,11 +2522,6 @@ Module PlotPresets
         AsCircle = 2
     End Enum
 
-    ''' <summary>A text line's VertAlign, 0 as the legend entries set it.</summary>
-    Public Enum VertPos As Integer
-        Left = 0
-    End Enum
-
     ''' <summary>Legend.TLabWidthSource: 1 takes the common width kept on TextLabels(0).</summary>
     Public Enum SourceType As Integer
         CommonSource = 1

@@ -2864,6 +2864,10 @@ Public Module Enums
         Group = 100
     End Enum
     ''' <summary>Group numbers of a two-group plot: the first and the second group.</summary>
+    ''' <summary>A text line's VertAlign: 0 aligns the text by its top, as the legend entries set it.</summary>
+    Enum _VertAlign
+        Top = 0
+    End Enum
     Enum _Z3Type
         One = 1
         Two = 2
