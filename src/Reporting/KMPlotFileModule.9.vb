@@ -154,10 +154,10 @@ Partial Module KMPlotFileModule
 			End If
 			Ex.Custom = 0
 			' Missing data bounds fall back to Y from 0 to 10 and X from 0 to 50.
-			If DataBounds.YMax <> dbMissing Then Ex.YMax = DataBounds.YMax Else Ex.YMax = 10
-			If DataBounds.YMin <> dbMissing Then Ex.YMin = DataBounds.YMin Else Ex.YMin = 0
-			If DataBounds.XMax <> dbMissing Then Ex.XMax = DataBounds.XMax Else Ex.XMax = 50
-			If DataBounds.XMin <> dbMissing Then Ex.XMin = DataBounds.XMin Else Ex.XMin = 0
+			If DataBounds.YMax <> GlobalSettings.NegativeMaxDoubleLimit Then Ex.YMax = DataBounds.YMax Else Ex.YMax = 10
+			If DataBounds.YMin <> GlobalSettings.NegativeMaxDoubleLimit Then Ex.YMin = DataBounds.YMin Else Ex.YMin = 0
+			If DataBounds.XMax <> GlobalSettings.NegativeMaxDoubleLimit Then Ex.XMax = DataBounds.XMax Else Ex.XMax = 50
+			If DataBounds.XMin <> GlobalSettings.NegativeMaxDoubleLimit Then Ex.XMin = DataBounds.XMin Else Ex.XMin = 0
 
 			NumOrder = 27
 			' Order gets 28 entries holding the identity sequence 0..27, which must be filled
