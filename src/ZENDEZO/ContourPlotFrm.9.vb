@@ -25,10 +25,10 @@ Partial Public Class ContourPlotFrm
 					' ItemCheck fires before the check state changes, so the new state comes from
 					' e.NewValue. List positions are zero-based; GroupOrder is one-based and maps
 					' a position to its GLab index.
-					ContourPlot.Legend.GroupLabels(ContourPlot.Legend.GroupOrder(e.Index + 1)).Show = LegType.Hide 'This is on or off
+					ContourPlot.Legend.GroupLabels(ContourPlot.Legend.GroupOrder(e.Index + 1)).Show = _YesNo.No 'This is on or off
 					ContourPanel05.Enabled = False 'Unchecked
 				Else
-					ContourPlot.Legend.GroupLabels(ContourPlot.Legend.GroupOrder(e.Index + 1)).Show = LegType.Show
+					ContourPlot.Legend.GroupLabels(ContourPlot.Legend.GroupOrder(e.Index + 1)).Show = _YesNo.Yes
 					ContourPanel05.Enabled = True
 				End If
 				StartPlotWorker()
@@ -39,10 +39,10 @@ Partial Public Class ContourPlotFrm
 				Index = _vLabOrder(e.Index + 1)
 				If Index <= ContourPlot.Legend.NumVLab And Index > 0 Then
 					If e.NewValue = CheckState.Unchecked Then
-						ContourPlot.Legend.ValueLabels2(Index).Show = LegType.Hide
+						ContourPlot.Legend.ValueLabels2(Index).Show = _YesNo.No
 						ContourPanel09.Enabled = False
 					Else
-						ContourPlot.Legend.ValueLabels2(Index).Show = LegType.Show
+						ContourPlot.Legend.ValueLabels2(Index).Show = _YesNo.Yes
 						ContourPanel09.Enabled = True
 					End If
 					StartPlotWorker()
@@ -53,10 +53,10 @@ Partial Public Class ContourPlotFrm
 				Index = _sLabOrder(e.Index + 1)
 				If Index <= ContourPlot.Legend.NumSLab And Index > 0 Then
 					If e.NewValue = CheckState.Unchecked Then
-						ContourPlot.Legend.SymbolLabels(Index).Show = LegType.Hide
+						ContourPlot.Legend.SymbolLabels(Index).Show = _YesNo.No
 						GetPanel24().Enabled = False
 					Else
-						ContourPlot.Legend.SymbolLabels(Index).Show = LegType.Show
+						ContourPlot.Legend.SymbolLabels(Index).Show = _YesNo.Yes
 						GetPanel24().Enabled = True
 					End If
 					StartPlotWorker()
