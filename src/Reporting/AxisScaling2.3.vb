@@ -651,21 +651,21 @@ Partial Module AxisScaling2
                             Dim VE As Int32 = Plt.Parms.VtHet
                             ' Codes 4 and 7 each draw the axis lines for one dendrogram axis and
                             ' the heat-map axis on the other direction.
-                            If Plt.Axis(DE).Line.Active = eActive.Active Then DendroLayout.DrawGridLines(4, DE, Plt.Axis(DE), Plt.Meta, Plt.Plot, Plt.Parms, Plt.GridLine1, Plt.GridLine2, g)
-                            If Plt.Axis(VE).Line.Active = eActive.Active Then DendroLayout.DrawGridLines(4, VE, Plt.Axis(VE), Plt.Meta, Plt.Plot, Plt.Parms, Plt.GridLine1, Plt.GridLine2, g)
+                            If Plt.Axis(DE).Line.Active = OffOn.On Then DendroLayout.DrawGridLines(4, DE, Plt.Axis(DE), Plt.Meta, Plt.Plot, Plt.Parms, Plt.GridLine1, Plt.GridLine2, g)
+                            If Plt.Axis(VE).Line.Active = OffOn.On Then DendroLayout.DrawGridLines(4, VE, Plt.Axis(VE), Plt.Meta, Plt.Plot, Plt.Parms, Plt.GridLine1, Plt.GridLine2, g)
 
                         Case 7
                             Dim DE As Int32 = Plt.Parms.VtDen
                             Dim VE As Int32 = Plt.Parms.HtHet
-                            If Plt.Axis(DE).Line.Active = eActive.Active Then DendroLayout.DrawGridLines(7, DE, Plt.Axis(DE), Plt.Meta, Plt.Plot, Plt.Parms, Plt.GridLine1, Plt.GridLine2, g)
-                            If Plt.Axis(VE).Line.Active = eActive.Active Then DendroLayout.DrawGridLines(7, VE, Plt.Axis(VE), Plt.Meta, Plt.Plot, Plt.Parms, Plt.GridLine1, Plt.GridLine2, g)
+                            If Plt.Axis(DE).Line.Active = OffOn.On Then DendroLayout.DrawGridLines(7, DE, Plt.Axis(DE), Plt.Meta, Plt.Plot, Plt.Parms, Plt.GridLine1, Plt.GridLine2, g)
+                            If Plt.Axis(VE).Line.Active = OffOn.On Then DendroLayout.DrawGridLines(7, VE, Plt.Axis(VE), Plt.Meta, Plt.Plot, Plt.Parms, Plt.GridLine1, Plt.GridLine2, g)
 
 
                         Case 5
 
                             ' Column labels are drawn only if either horizontal axis has Ref
                             ' active. Row labels under code 8 have no such check.
-                            If Plt.Axis(Plt.Parms.HtDen).Ref.Active <> eActive.NotActive Or Plt.Axis(Plt.Parms.HtHet).Ref.Active <> eActive.NotActive Then
+                            If Plt.Axis(Plt.Parms.HtDen).Ref.Active <> OffOn.Off Or Plt.Axis(Plt.Parms.HtHet).Ref.Active <> OffOn.Off Then
                                 ref = 0
                                 DendroLayout.DrawAxisLabels(ref, Plt.Plot, Plt.Parms.SpaceVars, ColDendro.NumRows, ColDendro.RowLabOut, Plt.Axis(Plt.Parms.HtDen), Plt.Axis(Plt.Parms.HtHet), Plt.Meta, Plt.Parms, g)
                             End If
