@@ -19,7 +19,7 @@ Partial Module LegendStructures
 
             ' Only the section that SaveBase writes to is read here. SaveStyled writes to a
             ' different section, which this method never reads.
-            value = IniFile.ReadValue(IniFile.IniSection.Default2, StringTable.ReadString(566899), StringTable.ReadString(193410), StringTable.ReadString(5922), 500)
+            value = ImageFactory.ReadValue(ImageFactory.GridArea.Default2, StringTable.ReadString(566899), StringTable.ReadString(193410), StringTable.ReadString(5922), 500)
             count = CInt(value)
             ' A stored value equal to the default means nothing was saved yet. The lines are then
             ' reset and written back, so the next load finds real entries.
@@ -87,7 +87,7 @@ Partial Module LegendStructures
             ' only after the loop ends.
             Cursor.Current = Cursors.WaitCursor
             Dim text As String = Count10.ToString
-            IniFile.WriteValue(IniFile.IniSection.Default2, StringTable.ReadString(566874), StringTable.ReadString(193410), text, True)
+            ImageFactory.WriteValue(ImageFactory.GridArea.Default2, StringTable.ReadString(566874), StringTable.ReadString(193410), text, True)
             Dim key As String
             For i As Integer = 0 To Count10
                 key = StringTable.ReadString(10077) & Trim(CStr(i))
@@ -100,7 +100,7 @@ Partial Module LegendStructures
             Dim oldCursor As Cursor = Cursor.Current
             Cursor.Current = Cursors.WaitCursor
             Dim text As String = Count10.ToString
-            IniFile.WriteValue(IniFile.IniSection.Default2, StringTable.ReadString(566899), StringTable.ReadString(193410), text, True)
+            ImageFactory.WriteValue(ImageFactory.GridArea.Default2, StringTable.ReadString(566899), StringTable.ReadString(193410), text, True)
             Dim key As String
             For i As Integer = 0 To Count10
                 key = StringTable.ReadString(10077) & Trim(CStr(i))
