@@ -259,12 +259,12 @@ Partial Module ContourRenderer
                     ' Automatic widens the grid's own range to a nice range. SameAsDataRange uses
                     ' the grid's minimum and maximum as they are.
                     Select Case plot.GradientRangeType
-                        Case GradientRangeEnum.Automatic
+                        Case ZENDEZO.Enums._GradientRangeType.Auto
                             Call CurveFitting.ComputeNiceRange(gridMin, gridMax, gradientMin, gradientMax)
-                        Case GradientRangeEnum.SameAsDataRange
+                        Case ZENDEZO.Enums._GradientRangeType.DataMinToMax
                             gradientMin = gridMin
                             gradientMax = gridMax
-                        Case GradientRangeEnum.Custom
+                        Case ZENDEZO.Enums._GradientRangeType.Custom
                             gradientMin = plot.GradientRangeCustomMin : gradientMax = plot.GradientRangeCustomMax
                             ' A custom range with equal ends would have zero width, so it falls
                             ' back to the automatic nice range. Reversed ends are swapped instead,

@@ -238,11 +238,11 @@ Partial Module NumberParser2
         End Select
         Select Case controlKind
             Case StringTable.ReadString(565938)
-                CallByName(CObj(panel.Controls(StringTable.ReadString(565938)))(index), StringTable.ReadString(565852), CallType.Let, ColorTranslator.FromOle(vbBlack))
+                CallByName(CObj(panel.Controls(StringTable.ReadString(565938)))(index), StringTable.ReadString(565852), CallType.Let, ColorTranslator.FromOle(RGB(0, 0, 0)))
             Case StringTable.ReadString(565943)
-                CallByName(CObj(panel.Controls(StringTable.ReadString(565845)))(index), StringTable.ReadString(565852), CallType.Let, ColorTranslator.FromOle(vbBlack))
+                CallByName(CObj(panel.Controls(StringTable.ReadString(565845)))(index), StringTable.ReadString(565852), CallType.Let, ColorTranslator.FromOle(RGB(0, 0, 0)))
             Case StringTable.ReadString(565950)
-                CallByName(CObj(panel.Controls(StringTable.ReadString(565920)))(index), StringTable.ReadString(565852), CallType.Let, ColorTranslator.FromOle(vbBlack))
+                CallByName(CObj(panel.Controls(StringTable.ReadString(565920)))(index), StringTable.ReadString(565852), CallType.Let, ColorTranslator.FromOle(RGB(0, 0, 0)))
         End Select
         ' Lets the panel repaint before the busy wait blocks the message loop.
         Application.DoEvents()

@@ -119,11 +119,11 @@ Namespace ZENDEZO
 
       If _isLoaded Then
         If RadioExampleAuto.Checked Then
-          _pieChart.DataLimits.Custom = NoYes.No
+          _pieChart.DataLimits.Custom = _YesNo.No
           _exYRangeChanged = 1
           PanelNC222.Enabled = False
         Else
-          _pieChart.DataLimits.Custom = NoYes.Yes
+          _pieChart.DataLimits.Custom = _YesNo.Yes
           _exYRangeChanged = 1
           PanelNC222.Enabled = True
         End If
