@@ -234,14 +234,14 @@ Partial Module LegendStructures
             If NumPieces <= NumObjects Then
                 Me.Version = 0
                 Me.Active = 0
-                Me.Line.Parse(g_blnk)
+                Me.Line.Parse("")
                 Me.LineAddEnds.SetActive(0)
                 Me.Option1 = 0
                 Me.Option2 = 0
                 Me.Option3 = 0
                 Me.Alpha = 0.05
                 Me.NumCalcs = 20
-                Me.Pen2.ReadFromString(g_blnk)
+                Me.Pen2.ReadFromString("")
                 Me.Length = 1
                 Me.X0 = 0
                 Me.X1 = 0
@@ -372,7 +372,7 @@ Partial Module LegendStructures
             If NumPieces <= NumObjects Then
                 Me.Version = 0
                 Me.Active = 0
-                Me.Line.Parse(g_blnk)
+                Me.Line.Parse("")
                 Me.Txt = ""
                 Me.LineAddEnds.Active = 0
                 Me.LineAddEnds.AddToEnd = 0
