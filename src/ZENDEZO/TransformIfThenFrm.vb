@@ -79,7 +79,7 @@ Public NotInheritable Class TransformIfThenFrm
 
     ' A leading GChar marks the transform as active. It is stripped before parsing, and Opened
     ' records it so the checkbox starts in the matching state.
-    If Microsoft.VisualBasic.Left(TransOld, 1) = GChar Then
+    If Microsoft.VisualBasic.Left(TransOld, 1) = StringTable.ReadString(201028) Then
       Opened = True
       TransOld = TransOld.Remove(0, 1)
     Else
@@ -123,7 +123,7 @@ Public NotInheritable Class TransformIfThenFrm
       TransOld = Trans
     End If
 
-    If Microsoft.VisualBasic.Left(TransOld, 1) = GChar Then
+    If Microsoft.VisualBasic.Left(TransOld, 1) = StringTable.ReadString(201028) Then
       Opened = True
       TransOld = TransOld.Remove(0, 1)
     Else
@@ -735,7 +735,7 @@ VarFound:
       If TransActiveCheckBox.Checked Then
         ' The active marker is added back only to a non-empty transform. An empty transform is
         ' stored without it even when the box is checked.
-        NewVarInfo.Transform = GChar & NewVarInfo.Transform
+        NewVarInfo.Transform = StringTable.ReadString(201028) & NewVarInfo.Transform
       End If
     End If
 
