@@ -2022,7 +2022,7 @@ Friend Module DendrogramRenderer
                                 Case 1
                                     Dim Rad As Single
                                     Rad = CSng(THeight / 3.4 * TempSize * SymbSize)
-                                    PtGroup.Shape.Value = _SymbolType.Square
+                                    PtGroup.Shape.Value = _SymbolShapes.Square
                                     PtGroup.BorderWidth = 0
                                     PtGroup.Radius = Rad
                                     PtGroup.PcntSize = 100
@@ -2062,7 +2062,7 @@ Friend Module DendrogramRenderer
                                         PtGroup.BorderWidth = PtGroup.BorderWidth * (Temp.Font.Size / 12.0F)
                                     End If
                                 Case 1
-                                    PtGroup.Shape.Value = _SymbolType.Square
+                                    PtGroup.Shape.Value = _SymbolShapes.Square
                                     PtGroup.BorderWidth = 0
 
                             End Select
