@@ -322,11 +322,11 @@ Partial Module ContourRenderer
                                         ' Labels left of the bar are aligned Far, otherwise Near.
                                         If (plot.GradientLegend.LabelLocation = GradientLegendLocationType.Left) Then
 
-                                            plot.GradientLegend.Label.HortAlign(0) = TextAlignType.Far
+                                            plot.GradientLegend.Label.HortAlign(0) = StringAlignment.Far
 
                                         Else
 
-                                            plot.GradientLegend.Label.HortAlign(0) = TextAlignType.Near
+                                            plot.GradientLegend.Label.HortAlign(0) = StringAlignment.Near
 
                                         End If
                                         ' Labels whose value lies outside minValue..maxValue are
