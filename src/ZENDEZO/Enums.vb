@@ -1,5 +1,5 @@
 Namespace ZENDEZO
-    Public Module Enums
+    Partial Public Module Enums
 
         Public Enum _DeletionTreatment
             EMPTY_CELL
