@@ -167,7 +167,7 @@ Partial Module AutoReportModule
                         Else
                             GlobalSettings.CurrentTextLine.Font.Size = 7
                         End If
-                        GlobalSettings.LastImportedPath = GlobalSettings.CurrentTextLine.BuildFormat()
+                        GlobalSettings.LastImportedPath = GlobalSettings.CurrentTextLine.Serialize()
                         GlobalSettings.CurrentFontStyle = GlobalSettings.CurrentTemplateStyle
 
                         GlobalSettings.CurrentTemplateStyle = Orientation2.Portrait
@@ -177,18 +177,18 @@ Partial Module AutoReportModule
 
                     Case 1
                         GlobalSettings.CurrentTextLine.Font.Size = 9
-                        GlobalSettings.LastImportedPath = GlobalSettings.CurrentTextLine.BuildFormat()
+                        GlobalSettings.LastImportedPath = GlobalSettings.CurrentTextLine.Serialize()
 
                     Case 2
                         GlobalSettings.CurrentTextLine.Font.Size = _
                                 SpecialFunctions.FitFontSize(9, GlobalSettings.MinFontCount)
-                        GlobalSettings.LastImportedPath = GlobalSettings.CurrentTextLine.BuildFormat()
+                        GlobalSettings.LastImportedPath = GlobalSettings.CurrentTextLine.Serialize()
 
 
                     Case 3
                         ' Reset values from an earlier set
                         GlobalSettings.CurrentTextLine.Font.Size = GlobalSettings.MinFontCount
-                        GlobalSettings.LastImportedPath = GlobalSettings.CurrentTextLine.BuildFormat()
+                        GlobalSettings.LastImportedPath = GlobalSettings.CurrentTextLine.Serialize()
 
                         GlobalSettings.CurrentTemplateStyle = GlobalSettings.CurrentFontStyle
                         GlobalSettings.LegendFontSize = GlobalSettings.AxisFontSize

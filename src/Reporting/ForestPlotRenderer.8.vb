@@ -181,15 +181,15 @@ Partial Module ForestPlotRenderer
             DataLabelFormat.SetDefaults(0)
             DataLabelFormatPct.SetDefaults(2)
             DataLabelPosition = 0
-            DataLabel.SetLabel(0, "")
+            DataLabel.SetText(0, "")
             DataLabel.ApplyLayoutPreset(14)
-            DataLabelPct.SetLabel(0, "")
+            DataLabelPct.SetText(0, "")
             DataLabelPct.ApplyLayoutPreset(14)
 
             With Labs
-                .Title1(2).SetTitle(1, s)
+                .Title1(2).SetText(1, s)
                 .Title1(2).ApplyLayoutPreset(13)
-                .Title2(2).SetTitle(0, "")
+                .Title2(2).SetText(0, "")
                 .Title2(2).ApplyLayoutPreset(2)
             End With
 
@@ -485,19 +485,19 @@ Partial Module ForestPlotRenderer
             ' assigned below, so those assignments are the last ones made in this method.
             SetForestPlotLabelLayout(Me)
 
-            Axis(0).Label.SetTitle(1, StringTable.ReadString(207165))
+            Axis(0).Label.SetText(1, StringTable.ReadString(207165))
             Axis(0).Label.ApplyLayoutPreset(8)
             Axis(0).Label.ApplyLayoutPreset(6)
 
-            Axis(1).Label.SetTitle(0, StringTable.ReadString(207165))
+            Axis(1).Label.SetText(0, StringTable.ReadString(207165))
             Axis(1).Label.ApplyLayoutPreset(8)
             Axis(1).Label.ApplyLayoutPreset(7)
 
-            Axis(2).Label.SetTitle(0, StringTable.ReadString(564971))
+            Axis(2).Label.SetText(0, StringTable.ReadString(564971))
             Axis(2).Label.ApplyLayoutPreset(7)
             Axis(2).Label.ApplyLayoutPreset(8)
 
-            Axis(3).Label.SetTitle(1, StringTable.ReadString(564971))
+            Axis(3).Label.SetText(1, StringTable.ReadString(564971))
             Axis(3).Label.ApplyLayoutPreset(6)
             Axis(3).Label.ApplyLayoutPreset(8)
 
@@ -520,7 +520,7 @@ Partial Module ForestPlotRenderer
                 .Ref.MaxRefPtStr = ""
                 .Ref.MinLineStr = ""
                 .Ref.MinRefPtStr = ""
-                .Ref.Label.SetLabelText(1, "")
+                .Ref.Label.SetText(1, "")
                 .Ref.Label.ApplyLayoutPreset(3)
                 .Ref.Label.ApplyLayoutPreset(4)
                 .Ref.Format.SetDefaults(0)
@@ -560,7 +560,7 @@ Partial Module ForestPlotRenderer
                 .Ref.MaxRefPtStr = ""
                 .Ref.MinLineStr = ""
                 .Ref.MinRefPtStr = ""
-                .Ref.Label.SetLabelText(1, "")
+                .Ref.Label.SetText(1, "")
                 .Ref.Label.ApplyLayoutPreset(4)
                 .Ref.Label.ApplyLayoutPreset(3)
                 .Ref.Format.SetDefaults(0)

@@ -48,8 +48,8 @@ Partial Module ForestPlotRenderer
                 K += 1 : Axis(3).AddFromClient(AR(K))
                 K += 1 : Axis(0).AddFromClient(AR(K))
                 K += 1 : Axis(1).AddFromClient(AR(K))
-                K += 1 : DataLabel.AddFromClient(AR(K))
-                K += 1 : DataLabelPct.AddFromClient(AR(K))
+                K += 1 : DataLabel.Parse(AR(K))
+                K += 1 : DataLabelPct.Parse(AR(K))
                 K += 1 : DataLabelFormat.AddFromClient(AR(K))
                 K += 1 : DataLabelFormatPct.AddFromClient(AR(K))
                 K += 1 : DataLabelPosition = CInt(NumberParser2.ParseNumericText(AR(K)))
@@ -154,8 +154,8 @@ Partial Module ForestPlotRenderer
             Serialize &= Sep & Axis(3).GetToClient
             Serialize &= Sep & Axis(0).GetToClient
             Serialize &= Sep & Axis(1).GetToClient
-            Serialize &= Sep & DataLabel.GetToClient
-            Serialize &= Sep & DataLabelPct.GetToClient
+            Serialize &= Sep & DataLabel.Serialize
+            Serialize &= Sep & DataLabelPct.Serialize
             Serialize &= Sep & DataLabelFormat.Serialize
             Serialize &= Sep & DataLabelFormatPct.Serialize
             Serialize &= Sep & DataLabelPosition.ToString

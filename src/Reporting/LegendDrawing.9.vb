@@ -334,11 +334,11 @@ Partial Module LegendDrawing
             DataLabel.SetText(0, "")
             DataLabel.ApplyLayoutPreset(14)
 
-            Labs.Title1(2).SetCaption(1,
+            Labs.Title1(2).SetText(1,
                                       StringTable.ReadString(564964))
             Labs.Title1(2).ApplyLayoutPreset(2)
 
-            Labs.Title2(2).SetCaption(1,
+            Labs.Title2(2).SetText(1,
                                       StringTable.ReadString(230843))
             Labs.Title2(2).ApplyLayoutPreset(2)
 
@@ -346,7 +346,7 @@ Partial Module LegendDrawing
 
             Select Case inputType
                 Case Enums._ProcDataInputType.MeansPlot, Enums._ProcDataInputType.DiffsPlot, Enums._ProcDataInputType.DiffsPlot1
-                    Labs.Title1(3).SetCaption(1,
+                    Labs.Title1(3).SetText(1,
                                               StringTable.ReadString(565694))
                     Labs.Title1(3).ApplyLayoutPreset(2)
             End Select
@@ -362,7 +362,7 @@ Partial Module LegendDrawing
             For i = 0 To LegendBP.NumLab
                 With LegendBP.Lab(i)
                     .TxT.SetText(1, StringTable.ReadString(565701) & i.ToString)
-                    .Title.SetTitle(1, StringTable.ReadString(97105))
+                    .Title.SetText(1, StringTable.ReadString(97105))
                     .TxT.ApplyLayoutPreset(2)
                     .Title.ApplyLayoutPreset(2)
                     .SymbolSize = 100
@@ -407,17 +407,17 @@ Partial Module LegendDrawing
                 Dim strLegendLabel As String = StringTable.ReadString(97105)
                 strLegendLabel = CellClassifier.ChooseByFlag(NumFactors, strLegendLabel,
                                                              StringTable.ReadString(564978))
-                Legend.Label.SetTitle(1,
+                Legend.Label.SetText(1,
                                       strLegendLabel)
             Else
                 Dim strLegendLabel As String = StringTable.ReadString(564971)
                 strLegendLabel = CellClassifier.ChooseByFlag(NumFactors, strLegendLabel, StringTable.ReadString(564978))
-                Legend.Label.SetTitle(1,
+                Legend.Label.SetText(1,
                                       strLegendLabel)
             End If
 
             Legend.Label.ApplyLayoutPreset(5)
-            Legend.Label2.SetTitle(0,
+            Legend.Label2.SetText(0,
                                    StringTable.ReadString(29079))
             Legend.Label2.ApplyLayoutPreset(5)
             Legend.ShiftH = 0
@@ -681,18 +681,18 @@ Partial Module LegendDrawing
                 End Select
             End If
 
-            Axis(0).Label.SetCaption(1, strXLabel)
+            Axis(0).Label.SetText(1, strXLabel)
             Axis(0).Label.ApplyLayoutPreset(8)
             Axis(0).Label.ApplyLayoutPreset(6)
-            Axis(1).Label.SetCaption(0, strXLabel)
+            Axis(1).Label.SetText(0, strXLabel)
             Axis(1).Label.ApplyLayoutPreset(8)
             Axis(1).Label.ApplyLayoutPreset(7)
 
-            Axis(2).Label.SetCaption(0, StringTable.ReadString(564971))
+            Axis(2).Label.SetText(0, StringTable.ReadString(564971))
             Axis(2).Label.ApplyLayoutPreset(7)
             Axis(2).Label.ApplyLayoutPreset(8)
 
-            Axis(3).Label.SetCaption(1, StringTable.ReadString(564971))
+            Axis(3).Label.SetText(1, StringTable.ReadString(564971))
             Axis(3).Label.ApplyLayoutPreset(6)
             Axis(3).Label.ApplyLayoutPreset(8)
 
@@ -718,7 +718,7 @@ Partial Module LegendDrawing
                 .MaxRefPtStr = ""
                 .MinLineStr = ""
                 .MinRefPtStr = ""
-                .Label.SetLabel(1, "")
+                .Label.SetText(1, "")
                 .Label.ApplyLayoutPreset(3)
                 .Label.ApplyLayoutPreset(4)
                 .Format.SetDefaults(0)
@@ -761,7 +761,7 @@ Partial Module LegendDrawing
                 .MaxRefPtStr = ""
                 .MinLineStr = ""
                 .MinRefPtStr = ""
-                .Label.SetLabel(1, "")
+                .Label.SetText(1, "")
                 .Label.ApplyLayoutPreset(4)
                 .Label.ApplyLayoutPreset(3)
                 .Format.SetDefaults(0)

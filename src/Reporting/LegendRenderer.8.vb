@@ -282,7 +282,7 @@ Partial Module LegendRenderer
 
             ' Add text on the median line.
             DataLabelPosition = 4 ' middle of median
-            DataLabel.Assign(0, "")
+            DataLabel.SetText(0, "")
             DataLabel.ApplyLayoutPreset(14)
 
             ' Box
@@ -309,8 +309,8 @@ Partial Module LegendRenderer
             ReDim LegendBP.Lab(LegendBP.NumLab)
             For Groups = 0 To LegendBP.NumLab
                 With LegendBP.Lab(Groups)
-                    .TxT.Assign(1, StringTable.ReadString(565701) & Groups.ToString)
-                    .Title.SetCaption(1, StringTable.ReadString(97105))
+                    .TxT.SetText(1, StringTable.ReadString(565701) & Groups.ToString)
+                    .Title.SetText(1, StringTable.ReadString(97105))
                     .TxT.ApplyLayoutPreset(2)
                     .Title.ApplyLayoutPreset(2)
                     .SymbolSize = 100
@@ -357,9 +357,9 @@ Partial Module LegendRenderer
             ' NumFactors decides whether the caption chosen by form type or the alternative string
             ' is used.
             F = CellClassifier.ChooseByFlag(NumFactors, F, StringTable.ReadString(564978))
-            Legend.Label.SetCaption(1, F)
+            Legend.Label.SetText(1, F)
             Legend.Label.ApplyLayoutPreset(5)
-            Legend.Label2.SetCaption(0, StringTable.ReadString(29079))
+            Legend.Label2.SetText(0, StringTable.ReadString(29079))
             Legend.Label2.ApplyLayoutPreset(5)
 
             Legend.ShiftH = 0
@@ -649,7 +649,7 @@ Partial Module LegendRenderer
                 .Ref.MaxRefPtStr = ""
                 .Ref.MinLineStr = ""
                 .Ref.MinRefPtStr = ""
-                .Ref.Label.SetFormat(1, "")
+                .Ref.Label.SetText(1, "")
                 .Ref.Label.ApplyLayoutPreset(3)
                 .Ref.Label.ApplyLayoutPreset(4)
                 .Ref.Format.SetDefaults(0)
@@ -690,7 +690,7 @@ Partial Module LegendRenderer
                 .Ref.MaxRefPtStr = ""
                 .Ref.MinLineStr = ""
                 .Ref.MinRefPtStr = ""
-                .Ref.Label.SetFormat(1, "")
+                .Ref.Label.SetText(1, "")
                 .Ref.Label.ApplyLayoutPreset(4)
                 .Ref.Label.ApplyLayoutPreset(3)
                 .Ref.Format.SetDefaults(0)

@@ -50,7 +50,7 @@ Partial Module LegendStructures
                 j = j + 1 : Axis(3).LoadFromString(e(j))
                 j = j + 1 : Axis(0).LoadFromString(e(j))
                 j = j + 1 : Axis(1).LoadFromString(e(j))
-                j = j + 1 : DataLabel.LoadFromString(e(j))
+                j = j + 1 : DataLabel.Parse(e(j))
                 j = j + 1 : DataLabelPosition = CInt(NumberParser2.ParseNumericText(e(j)))
                 j = j + 1 : DataLabelOverrideColor = CInt(NumberParser2.ParseNumericText(e(j)))
                 j = j + 1 : DataLabelOverrideSize = CInt(NumberParser2.ParseNumericText(e(j)))

@@ -572,7 +572,7 @@ Namespace Reporting
             GlobalSettings.WindowHeight = CInt(Val(ImageFactory.ReadValue(ImageFactory.GridArea.Default2, StringTable.ReadString(47435), StringTable.ReadString(1427838), StringTable.ReadString(5922), 500)))
             GlobalSettings.LastSavedPath = Replace(Trim(ImageFactory.ReadValue(ImageFactory.GridArea.Default2, StringTable.ReadString(47435), StringTable.ReadString(261230), "", 500)), StringTable.ReadString(261249), StringTable.ReadString(199251))
             GlobalSettings.LastImportedPath = Trim(ImageFactory.ReadValue(ImageFactory.GridArea.Default2, StringTable.ReadString(47435), StringTable.ReadString(260734), StringTable.ReadString(28406), 500))
-            GlobalSettings.CurrentTextLine.Load(GlobalSettings.LastImportedPath)
+            GlobalSettings.CurrentTextLine.Parse(GlobalSettings.LastImportedPath)
             GlobalSettings.TextLineIndex = CInt(Val(ImageFactory.ReadValue(ImageFactory.GridArea.Default2, StringTable.ReadString(47435), StringTable.ReadString(260761), StringTable.ReadString(20644), 500)))
             GlobalSettings.PreviousTextLineIndex = CInt(Val(ImageFactory.ReadValue(ImageFactory.GridArea.Default2, StringTable.ReadString(47435), StringTable.ReadString(260926), StringTable.ReadString(28406), 500)))
             GlobalSettings.RightMarginValue = CInt(Val(ImageFactory.ReadValue(ImageFactory.GridArea.Default2, StringTable.ReadString(47435), StringTable.ReadString(261141), StringTable.ReadString(28406), 500)))

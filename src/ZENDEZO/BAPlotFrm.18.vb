@@ -448,10 +448,10 @@ Partial Public NotInheritable Class BAPlotFrm
 			Else
 				With _plot.Legend.ValueLabels2(L)
 
-					.TxT.TLab(1) = Lab1
-					.TxT.FontType = 1
-					.Title.TLab(1) = StringTable.ReadString(50523)
-					.Title.FontType = 1
+					.TxT.SetText(1, Lab1)
+					.TxT.ApplyLayoutPreset(1)
+					.Title.SetText(1, StringTable.ReadString(50523))
+					.Title.ApplyLayoutPreset(1)
 
 					.CustomFont = 0
 					.CustomLabel = 0

@@ -69,10 +69,10 @@ Partial Public NotInheritable Class BarChartFrm
 				Chart.Legend.ValueLabels2(Ndx1) = CType((OldLabels(NewNdx)).Clone(), LegendStructures.LegendGroupType)
 			Else
 				With Chart.Legend.ValueLabels2(Ndx1)
-					.TxT.SetItem(1, NewLabel)
-					.TxT.SetCount(1)
-					.Title.SetItem(1, StringTable.ReadString(50523))
-					.Title.SetCount(1)
+					.TxT.SetText(1, NewLabel)
+					.TxT.ApplyLayoutPreset(1)
+					.Title.SetText(1, StringTable.ReadString(50523))
+					.Title.ApplyLayoutPreset(1)
 					.CustomFont = 0
 					.CustomFont = 0
 					.CustomLabel = 0

@@ -57,10 +57,10 @@ Partial Public NotInheritable Class BoxPlotFrm
                 ' An extra line with no earlier entry gets a hidden, one-line default entry,
                 ' tagged with its label so the next rebuild can find it.
                 With _boxPlot.Legend.ValueLabels2(lineNum)
-                    .TxT.Txt(1) = varLabel
-                    .TxT.TxtLines = 1
-                    .Title.Txt(1) = StringTable.ReadString(50523)
-                    .Title.TxtLines = 1
+                    .TxT.SetText(1, varLabel)
+                    .TxT.ApplyLayoutPreset(1)
+                    .Title.SetText(1, StringTable.ReadString(50523))
+                    .Title.ApplyLayoutPreset(1)
                     .CustomFont = 0
                     .CustomFont = 0
                     .CustomLabel = 0

@@ -57,9 +57,9 @@ Partial Public NotInheritable Class CFPlotFrm
                 'initialize the new legend group
                 With _scatterPlot.Legend.ValueLabels2(OnAt)
                     .TxT.Text(1) = Lab
-                    .TxT.ClearStyle(1)
+                    .TxT.ApplyLayoutPreset(1)
                     .Title.Text(1) = StringTable.ReadString(50523)
-                    .Title.ClearStyle(1)
+                    .Title.ApplyLayoutPreset(1)
                     .CustomFont = 0
                     .CustomLabel = 0
                     .CustomLayout = 0

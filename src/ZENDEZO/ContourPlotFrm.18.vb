@@ -319,9 +319,9 @@ Partial Public NotInheritable Class ContourPlotFrm
                 ' A reference line with no stored label gets default settings, with Show set to 0.
                 With ContourPlot.Legend.ValueLabels2(VLabIndex)
                     .TxT.SetText(1, Lab)
-                    .TxT.SetTranslate(1)
+                    .TxT.ApplyLayoutPreset(1)
                     .Title.SetText(1, StringTable.ReadString(50523))
-                    .Title.SetTranslate(1)
+                    .Title.ApplyLayoutPreset(1)
                     .CustomFont = 0
                     .CustomLabel = 0
                     .CustomLayout = 0

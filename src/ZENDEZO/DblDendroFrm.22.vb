@@ -350,9 +350,9 @@ Partial Public NotInheritable Class DblDendroFrm
 				' (Show = 0).
 				With _dendroStructure.Legend.ValueLabels2(JPos)
 					.TxT.SetText(1, LineLabel)
-					.TxT.ApplyDefaults(1)
+					.TxT.ApplyLayoutPreset(1)
 					.Title.SetText(1, StringTable.ReadString(50523))
-					.Title.ApplyDefaults(1)
+					.Title.ApplyLayoutPreset(1)
 					.CustomFont = 0
 					.CustomFont = 0
 					.CustomLabel = 0

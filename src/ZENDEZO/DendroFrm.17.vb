@@ -327,10 +327,10 @@ Namespace ZENDEZO
                     _dendro.Legend.ValueLabels2(NumRefLines) = TempLabel(WasFoundId).Clone
                 Else
                     With _dendro.Legend.ValueLabels2(NumRefLines)
-                        .TxT.SetString(1, LineTitle)
-                        .TxT.SetStringNumber(1)
-                        .Title.SetString(1, StringTable.ReadString(50523))
-                        .Title.SetStringNumber(1)
+                        .TxT.SetText(1, LineTitle)
+                        .TxT.ApplyLayoutPreset(1)
+                        .Title.SetText(1, StringTable.ReadString(50523))
+                        .Title.ApplyLayoutPreset(1)
                         .CustomFont = 0 'no longer used
                         .CustomFont = 0
                         .CustomLabel = 0

@@ -457,9 +457,9 @@ Partial Public NotInheritable Class ForestPlotFrm
                 PlotStructure.Legend.ValueLabels2(LimitCounter) = templabel(TempInteger).Clone
             Else
                 PlotStructure.Legend.ValueLabels2(LimitCounter).TxT.Text(1) = AddonLineLabel
-                PlotStructure.Legend.ValueLabels2(LimitCounter).TxT.ResetFont(1)
+                PlotStructure.Legend.ValueLabels2(LimitCounter).TxT.ApplyLayoutPreset(1)
                 PlotStructure.Legend.ValueLabels2(LimitCounter).Title.Text(1) = StringTable.ReadString(50523)
-                PlotStructure.Legend.ValueLabels2(LimitCounter).Title.ResetFont(1)
+                PlotStructure.Legend.ValueLabels2(LimitCounter).Title.ApplyLayoutPreset(1)
 
                 PlotStructure.Legend.ValueLabels2(LimitCounter).CustomFont = 0
                 PlotStructure.Legend.ValueLabels2(LimitCounter).CustomFont = 0

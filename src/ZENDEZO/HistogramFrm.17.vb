@@ -271,9 +271,9 @@ Partial Public NotInheritable Class HistogramFrm
                 ' length 20 and width 1.
                 With _histogram.Legend.ValueLabels2(J)
                     .TxT.SetText(1, ExVRefName)
-                    .TxT.SetBold(1)
+                    .TxT.ApplyLayoutPreset(1)
                     .Title.SetText(1, StringTable.ReadString(50523))
-                    .Title.SetBold(1)
+                    .Title.ApplyLayoutPreset(1)
                     .CustomFont = 0
                     .CustomLabel = 0
                     .CustomLayout = 0

@@ -49,9 +49,9 @@ Partial Public NotInheritable Class KMPlotFrm
                 ' Define the label
                 With Plot.Legend.ValueLabels2(J1)
                     .TxT.SetText(1, IVar)
-                    .TxT.SetCountLines(1)
+                    .TxT.ApplyLayoutPreset(1)
                     .Title.SetText(1, Reporting.StringTable.ReadString(50523))
-                    .Title.SetCountLines(1)
+                    .Title.ApplyLayoutPreset(1)
                     .CustomFont = 0
                     .CustomLabel = 0
                     .CustomLayout = 0

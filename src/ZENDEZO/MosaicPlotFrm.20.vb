@@ -326,9 +326,9 @@ Partial Public NotInheritable Class MosaicPlotFrm
 			Else
 				With MosaicPlot.Legend.ValueLabels2(lineIndex)
 					.TxT.SetText(1, label)
-					.TxT.SetDefault(1)
+					.TxT.ApplyLayoutPreset(1)
 					.Title.SetText(1, StringTable.ReadString(50523))
-					.Title.SetDefault(1)
+					.Title.ApplyLayoutPreset(1)
 					.CustomFont = 0
 					.CustomFont = 0
 					.CustomLabel = 0

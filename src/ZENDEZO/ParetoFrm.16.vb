@@ -333,9 +333,9 @@ Partial Public NotInheritable Class ParetoFrm
 				'R307 plot
 				With _barChart.Legend.ValueLabels2(J)
 					.TxT.SetText(1, LabelWas)
-					.TxT.UpdateText(1)
+					.TxT.ApplyLayoutPreset(1)
 					.Title.SetText(1, StringTable.ReadString(50523))
-					.Title.UpdateText(1)
+					.Title.ApplyLayoutPreset(1)
 					.CustomFont = 0
 					.CustomFont = 0
 					.CustomLabel = 0

@@ -314,9 +314,9 @@ Partial Public NotInheritable Class PieChartFrm
                 _pieChart.Legend.ValueLabels2(J) = CType(OverLay(L).Clone, Reporting.LegendStructures.LegendGroupType)
             Else
                 _pieChart.Legend.ValueLabels2(J).TxT.SetText(1, MacroLab)
-                _pieChart.Legend.ValueLabels2(J).TxT.Activate(1)
+                _pieChart.Legend.ValueLabels2(J).TxT.ApplyLayoutPreset(1)
                 _pieChart.Legend.ValueLabels2(J).Title.SetText(1, Reporting.StringTable.ReadString(50523))
-                _pieChart.Legend.ValueLabels2(J).Title.Activate(1)
+                _pieChart.Legend.ValueLabels2(J).Title.ApplyLayoutPreset(1)
                 _pieChart.Legend.ValueLabels2(J).CustomFont = 0
                 _pieChart.Legend.ValueLabels2(J).CustomLabel = 0
                 _pieChart.Legend.ValueLabels2(J).CustomLayout = 0

@@ -523,10 +523,10 @@ Partial Public NotInheritable Class ProbPlotFrm
                 ' An extra line with no earlier entry gets a hidden default label titled from the
                 ' string table.
                 With _probPlot.Legend.ValueLabels2(tly)
-                    .TxT.Tx(1) = pannlab
-                    .TxT.ResetFont(1)
-                    .Title.Tx(1) = StringTable.ReadString(50523)
-                    .Title.ResetFont(1)
+                    .TxT.SetText(1, pannlab)
+                    .TxT.ApplyLayoutPreset(1)
+                    .Title.SetText(1, StringTable.ReadString(50523))
+                    .Title.ApplyLayoutPreset(1)
                     .CustomFont = 0
                     .CustomLabel = 0
                     .CustomLayout = 0

@@ -372,8 +372,8 @@ Partial Public NotInheritable Class QCPlotFrm
                 Plot.Legend.ValueLabels2(NE) = DirectCast(TemV(is1).Clone(), LegendGroupType)
             Else
                 With Plot.Legend.ValueLabels2(NE)
-                    .TxT.SetTextItem(1, tl) : .TxT.SetActive(1)
-                    .Title.SetTextItem(1, StringTable.ReadString(50523)) : .Title.SetActive(1)
+                    .TxT.SetText(1, tl) : .TxT.ApplyLayoutPreset(1)
+                    .Title.SetText(1, StringTable.ReadString(50523)) : .Title.ApplyLayoutPreset(1)
                     .CustomFont = 0 : .CustomLabel = 0 : .CustomLayout = 0
                     .Length = 20 : .Show = 0 : .Width = 1
                     .RefLineLabel = tl

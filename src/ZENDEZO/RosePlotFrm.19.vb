@@ -274,10 +274,10 @@ Partial Public NotInheritable Class RosePlotFrm
 				_rosePlot.Legend.ValueLabels2(LineIndex) = CType(OldLabels(Match).Clone(), LegendStructures.LegendGroupType)
 			Else
 				With _rosePlot.Legend.ValueLabels2(LineIndex)
-					.TxT.SetItem(1, Label)
-					.TxT.SetCount(1)
-					.Title.SetItem(1, StringTable.ReadString(50523))
-					.Title.SetCount(1)
+					.TxT.SetText(1, Label)
+					.TxT.ApplyLayoutPreset(1)
+					.Title.SetText(1, StringTable.ReadString(50523))
+					.Title.ApplyLayoutPreset(1)
 					.CustomFont = 0
 					.CustomLabel = 0
 					.CustomLayout = 0

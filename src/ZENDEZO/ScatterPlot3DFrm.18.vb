@@ -94,10 +94,10 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
                 Plot.Legend.ValueLabels2(Count) = CType(HoldLine(j).Clone, LegendStructures.LegendGroupType)
             Else
                 With Plot.Legend.ValueLabels2(Count)
-                    .TxT.StringArray(1) = RefLineLabel
-                    .TxT.NumStrings = 1
-                    .Title.StringArray(1) = StringTable.ReadString(50523)
-                    .Title.NumStrings = 1
+                    .TxT.SetText(1, RefLineLabel)
+                    .TxT.ApplyLayoutPreset(1)
+                    .Title.SetText(1, StringTable.ReadString(50523))
+                    .Title.ApplyLayoutPreset(1)
 
                     .CustomFont = 0
                     .CustomLabel = 0

@@ -326,10 +326,10 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                 ' A new label starts hidden with default layout. RefLineLabel stores the label so
                 ' a later rebuild can match it again.
                 With _scatterPlot.Legend.ValueLabels2(i)
-                    .TxT.SetLabel(1, olabel)
-                    .TxT.ShowLabel(1)
-                    .Title.SetLabel(1, StringTable.ReadString(50523))
-                    .Title.ShowLabel(1)
+                    .TxT.SetText(1, olabel)
+                    .TxT.ApplyLayoutPreset(1)
+                    .Title.SetText(1, StringTable.ReadString(50523))
+                    .Title.ApplyLayoutPreset(1)
                     .CustomFont = 0
                     .CustomLabel = 0
                     .CustomLayout = 0

@@ -156,9 +156,9 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
                 ' Create a new variable name
                 With SurfacePlot.Legend.ValueLabels2(j)
                     .TxT.SetText(1, x)
-                    .TxT.SetEnabled(1)
+                    .TxT.ApplyLayoutPreset(1)
                     .Title.SetText(1, Reporting.StringTable.ReadString(50523))
-                    .Title.SetEnabled(1)
+                    .Title.ApplyLayoutPreset(1)
                     .CustomFont = 0
                     .CustomLabel = 0
                     .CustomLayout = 0

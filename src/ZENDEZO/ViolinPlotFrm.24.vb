@@ -54,9 +54,9 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 'Labels without a matching reference line are initialized
                 With _violinPlot.Legend.ValueLabels2(StopI)
                     .TxT.SetText(1, SearchName)
-                    .TxT.SetBold(1)
+                    .TxT.ApplyLayoutPreset(1)
                     .Title.SetText(1, StringTable.ReadString(50523))
-                    .Title.SetBold(1)
+                    .Title.ApplyLayoutPreset(1)
                     .CustomFont = 0
                     .CustomFont = 0
                     .CustomLabel = 0
