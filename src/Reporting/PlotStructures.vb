@@ -2818,7 +2818,7 @@ Namespace Reporting
     ''' <summary>
     ''' Only value fields, so assignment gives a fully independent copy.
     ''' </summary>
-    Public Structure DendroPoints
+    Partial Public Structure DendroPoints
       Public Start As Integer
       Public Data As Integer
       Public LeftItem As Integer
