@@ -1334,7 +1334,7 @@ Module Reporting2
         Dim ChartSettings As PassChartType
         Dim PlotSettings As PassPlotType
     End Structure
-    Structure AxisInfo
+    Partial Structure AxisInfo
         Dim Text1 As String
         Dim Text2 As String
         Dim Text3 As String

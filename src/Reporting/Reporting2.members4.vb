@@ -1,0 +1,133 @@
+Namespace Reporting
+Partial Module Reporting2
+
+    Partial Structure AxisInfo
+        ''' <summary>
+        ''' The names the report writers give the text slots: Text1 holds the X axis label or variable
+        ''' name (or a title), Text2 the Y one (or a subtitle), Text3 the group label (or a caption),
+        ''' Text4 the subject or weight label.
+        ''' </summary>
+        Property XLabel As String
+            Get
+                Return Text1
+            End Get
+            Set(value As String)
+                Text1 = value
+            End Set
+        End Property
+        Property XName As String
+            Get
+                Return Text1
+            End Get
+            Set(value As String)
+                Text1 = value
+            End Set
+        End Property
+        Property XVarName As String
+            Get
+                Return Text1
+            End Get
+            Set(value As String)
+                Text1 = value
+            End Set
+        End Property
+        Property VariableName As String
+            Get
+                Return Text1
+            End Get
+            Set(value As String)
+                Text1 = value
+            End Set
+        End Property
+        Property AxisLabel As String
+            Get
+                Return Text1
+            End Get
+            Set(value As String)
+                Text1 = value
+            End Set
+        End Property
+        Property Title As String
+            Get
+                Return Text1
+            End Get
+            Set(value As String)
+                Text1 = value
+            End Set
+        End Property
+        Property YLabel As String
+            Get
+                Return Text2
+            End Get
+            Set(value As String)
+                Text2 = value
+            End Set
+        End Property
+        Property YName As String
+            Get
+                Return Text2
+            End Get
+            Set(value As String)
+                Text2 = value
+            End Set
+        End Property
+        Property YVarName As String
+            Get
+                Return Text2
+            End Get
+            Set(value As String)
+                Text2 = value
+            End Set
+        End Property
+        Property SubTitle As String
+            Get
+                Return Text2
+            End Get
+            Set(value As String)
+                Text2 = value
+            End Set
+        End Property
+        Property GroupLabel As String
+            Get
+                Return Text3
+            End Get
+            Set(value As String)
+                Text3 = value
+            End Set
+        End Property
+        Property GroupVariableName As String
+            Get
+                Return Text3
+            End Get
+            Set(value As String)
+                Text3 = value
+            End Set
+        End Property
+        Property Caption As String
+            Get
+                Return Text3
+            End Get
+            Set(value As String)
+                Text3 = value
+            End Set
+        End Property
+        Property SubLabel As String
+            Get
+                Return Text4
+            End Get
+            Set(value As String)
+                Text4 = value
+            End Set
+        End Property
+        Property WeightVariableName As String
+            Get
+                Return Text4
+            End Get
+            Set(value As String)
+                Text4 = value
+            End Set
+        End Property
+    End Structure
+
+End Module
+End Namespace
