@@ -398,7 +398,7 @@ Module Constants
     ''' Assigning this structure copies Style by value, but Counts, Indices, Names and Ranks stay
     ''' shared with the source until AllocateBuffers replaces them.
     ''' </summary>
-    Public Structure PageSetupType
+    Partial Public Structure PageSetupType
         Public Rows As Integer
         Public Columns As Integer
         Public Depth As Integer

@@ -26,7 +26,7 @@ panel As ZENDEZO.PanelFrm)
             LevelsTotal = 17
             ' Arrays are sized LevelsTotal + 1 so statistics can be indexed 1 to 17. Slot 0 is not
             ' filled.
-            CalcContext.LevelFlags = New Integer(2) {}
+            CalcContext.Counts = New Integer(2) {}
             CalcContext.StatCodes = New Integer(LevelsTotal) {}
             CalcContext.StatLabels = New String(LevelsTotal) {}
 

@@ -43,7 +43,7 @@ Partial Friend NotInheritable Class CrosstabBuilder
 
             ' Any other ProcedureType leaves CellStride at its earlier value.
             Case 6 'rcb|bibd|latsq|model|balmodel
-                CellStride = CalcContext.ReplicateCount + StepSize
+                CellStride = CalcContext.Flag + StepSize
 
             Case 5 'randomized
                 CellStride = FactorCount + StepSize
@@ -123,7 +123,7 @@ Partial Friend NotInheritable Class CrosstabBuilder
             For LevelCursor = 1 To ModelInfo.NumRows  'loops through the rows in the analysis
 
 
-                CalcContext.CurrentLevel = LevelCursor
+                CalcContext.Rows = LevelCursor
                 RowLevel = LevelCodes(1, LevelCursor)  'level of factor B for the current row
                 RowCursor = LevelCodes(2, LevelCursor) 'level of factor C for the current row
 
@@ -152,11 +152,11 @@ Partial Friend NotInheritable Class CrosstabBuilder
 
 
                 If (MissingFlag = 0) Then
-                    CalcContext.ResponseMode = 0
+                    CalcContext.Offset = 0
                     AccumulateCell(DataVars, SelectedFactors(FactorIndex), BreakParams(1).Freq, CalcContext, ParentPanel)
                     ' CellStore is indexed by replicate, then second-factor level, then
                     ' first-factor level.
-                    CellStore(CurrentRow, RowCursor, RowLevel) = CalcContext.CellValue
+                    CellStore(CurrentRow, RowCursor, RowLevel) = CalcContext.Style
                 End If
 
             Next LevelCursor
@@ -165,17 +165,17 @@ Partial Friend NotInheritable Class CrosstabBuilder
             ' factor. The corner cell is filled first, with CurrentLevel 0.
             If (ExtraCount <> 0) Then
 
-                CalcContext.CurrentLevel = 0
-                CalcContext.ResponseMode = 0
+                CalcContext.Rows = 0
+                CalcContext.Offset = 0
                 AccumulateCell(DataVars, SelectedFactors(FactorIndex), BreakParams(1).Freq, CalcContext, ParentPanel)
-                CellStore(CurrentRow, ColumnsTotal, RowsTotal) = CalcContext.CellValue
+                CellStore(CurrentRow, ColumnsTotal, RowsTotal) = CalcContext.Style
                 ' ResponseMode stays set for the whole loop. Mode 2 fills the last first-factor
                 ' slot for each second-factor level, and mode 1 below fills the last second-factor
                 ' slot for each first-factor level.
-                CalcContext.ResponseMode = 2
+                CalcContext.Offset = 2
                 For MissingCount = 1 To LevelFactors(2).NumLevels
                     RowCursor = MissingCount
-                    CalcContext.CurrentLevel = RowCursor
+                    CalcContext.Rows = RowCursor
                     MissingFlag = 0
                     If (CalcContext.FactorMissing(2) = 1) Then
                         If (RowCursor = 1) Then
@@ -186,14 +186,14 @@ Partial Friend NotInheritable Class CrosstabBuilder
                     End If
                     If (MissingFlag = 0) Then
                         AccumulateCell(DataVars, SelectedFactors(FactorIndex), BreakParams(1).Freq, CalcContext, ParentPanel)
-                        CellStore(CurrentRow, RowCursor, RowsTotal) = CalcContext.CellValue
+                        CellStore(CurrentRow, RowCursor, RowsTotal) = CalcContext.Style
                     End If
                 Next MissingCount
 
-                CalcContext.ResponseMode = 1
+                CalcContext.Offset = 1
                 For ColumnLevel = 1 To LevelFactors(1).NumLevels
                     RowLevel = ColumnLevel
-                    CalcContext.CurrentLevel = RowLevel
+                    CalcContext.Rows = RowLevel
                     MissingFlag = 0
                     If (CalcContext.FactorMissing(1) = 1) Then
                         If (RowLevel = 1) Then
@@ -204,7 +204,7 @@ Partial Friend NotInheritable Class CrosstabBuilder
                     End If
                     If (MissingFlag = 0) Then
                         AccumulateCell(DataVars, SelectedFactors(FactorIndex), BreakParams(1).Freq, CalcContext, ParentPanel)
-                        CellStore(CurrentRow, ColumnsTotal, RowLevel) = CalcContext.CellValue
+                        CellStore(CurrentRow, ColumnsTotal, RowLevel) = CalcContext.Style
                     End If
                 Next ColumnLevel
 

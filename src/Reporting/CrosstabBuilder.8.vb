@@ -6,7 +6,7 @@ Partial Friend NotInheritable Class CrosstabBuilder
 	
 	Private Sub BuildFactorTableWithSums()
 		
-		CalcContext.Dimensions = 1
+		CalcContext.Depth = 1
 		
 		AutoReportModule.WriteSectionList(12, 15, BlockCount, Sections)
 		
@@ -24,7 +24,7 @@ Partial Friend NotInheritable Class CrosstabBuilder
 			Initialize()
 			
 			' This is set after Initialize, so the printed table uses this stride.
-			CellStride = CalcContext.BaseStride + StepSize
+			CellStride = CalcContext.Flag + StepSize
 			
 			PrintRowFactorTable()
 			
@@ -40,7 +40,7 @@ Partial Friend NotInheritable Class CrosstabBuilder
 			
 			Initialize()
 			
-			CellStride = CalcContext.BaseStride + StepSize
+			CellStride = CalcContext.Flag + StepSize
 			
 			PrintColumnFactorTable()
 			
@@ -54,7 +54,7 @@ Partial Friend NotInheritable Class CrosstabBuilder
 	
 	Private Sub BuildFactorTableWithUnitSums()
 		
-		CalcContext.Dimensions = 1
+		CalcContext.Depth = 1
 		
 		AutoReportModule.WriteSectionList(12, 15, BlockCount, Sections)
 		
@@ -99,7 +99,7 @@ Partial Friend NotInheritable Class CrosstabBuilder
 	
 	Private Sub BuildFactorTableWithUnitSumsCopy()
 		
-		CalcContext.Dimensions = 1
+		CalcContext.Depth = 1
 		
 		AutoReportModule.WriteSectionList(12, 15, BlockCount, Sections)
 		
@@ -143,7 +143,7 @@ Partial Friend NotInheritable Class CrosstabBuilder
 	
 	Private Sub BuildNestedFactorTable()
 		
-		CalcContext.Dimensions = 2
+		CalcContext.Depth = 2
 		
 		AutoReportModule.WriteSectionList(12, 15, BlockCount, Sections)
 		
@@ -177,7 +177,7 @@ Partial Friend NotInheritable Class CrosstabBuilder
 	
 	Private Sub BuildNestedFactorTableSimple()
 		
-		CalcContext.Dimensions = 2
+		CalcContext.Depth = 2
 		
 		AutoReportModule.WriteSectionList(12, 15, BlockCount, Sections)
 		
@@ -205,7 +205,7 @@ Partial Friend NotInheritable Class CrosstabBuilder
 	
 	Private Sub BuildNestedFactorTableCopy()
 		
-		CalcContext.Dimensions = 2
+		CalcContext.Depth = 2
 		
 		AutoReportModule.WriteSectionList(12, 15, BlockCount, Sections)
 		
@@ -233,7 +233,7 @@ Partial Friend NotInheritable Class CrosstabBuilder
 	
 	Private Sub AccumulateFactorSums()
 		
-		CalcContext.Dimensions = 1
+		CalcContext.Depth = 1
 		
 		ActiveFactor = 1
 		
@@ -246,7 +246,7 @@ Partial Friend NotInheritable Class CrosstabBuilder
 			
 			Initialize()
 			
-			CellStride = CalcContext.BaseStride + StepSize
+			CellStride = CalcContext.Flag + StepSize
 			
 			PrintColumnFactorTable()
 			
@@ -282,7 +282,7 @@ Partial Friend NotInheritable Class CrosstabBuilder
 				' A negative flag marks a level to list (-1 is the Visual Basic True value).
 				' Column 1 takes the level caption and column 0 the factor's display name. Levels
 				' with other flags add no row.
-				If CalcContext.LevelFlags(RowIndex) < 0 Then
+				If CalcContext.StatCodes(RowIndex) < 0 Then
 					OutputRow = OutputRow + 1
 					ExportGrid(OutputRow, 1) = CaptionsThird(RowIndex)
 					ExportGrid(OutputRow, 0) = VarLabel

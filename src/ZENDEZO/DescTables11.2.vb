@@ -19,7 +19,7 @@ Partial Public NotInheritable Class DescTables11
 
 		AutoReportModule.InitRuler(HeaderInfo.TitleRuler)
 		ExtraInfo.Procedure = 1
-		PrintState.Reset()
+		PrintState.AllocateBuffers()
 
 		Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 		GlobalSettings.UpdateErrorCode = 0
@@ -62,7 +62,7 @@ Partial Public NotInheritable Class DescTables11
 		ColumnSpan = 0
 		HeaderCount = 1
 		' The panel value is doubled, so 40 becomes 80.
-		PrintState.CharsPerPage = CInt(PanelObjects(23).V(0) * 2)
+		PrintState.ResponseSortCode = CInt(PanelObjects(23).V(0) * 2)
 
 		'// Save stats selected
 		ReDim ArgValues(5)
@@ -133,10 +133,10 @@ Partial Public NotInheritable Class DescTables11
 
 		PanelLoader.ParseFieldSpec(CStr(PanelObjects(129).V(0)), PanelObjects(129).ComboList, HasDataRow, PrintState.StatCodes, SortKeys)
 
-		ArraySorter.ArgSortInts(0, HasDataRow, SortKeys, PrintState.StatOrder)
+		ArraySorter.ArgSortInts(0, HasDataRow, SortKeys, PrintState.Ranks)
 
 		ReDim PrintState.StatNames(HasDataRow)
-		PrintState.InsideCount = 0
+		PrintState.NegatedCount = 0
 		For i As Integer = 1 To HasDataRow
 			' ModeFlag is an absolute value, so any nonzero panel value selects the column
 			' wording.
@@ -155,7 +155,7 @@ Partial Public NotInheritable Class DescTables11
 		Next
 
 		' At least one statistic with code 1 must be selected.
-		If PrintState.InsideCount < 1 Then
+		If PrintState.NegatedCount < 1 Then
 			TitleText = StringTable.ReadString(1033950)
 			GoTo ExitWithError
 		End If
@@ -398,7 +398,7 @@ Partial Public NotInheritable Class DescTables11
 			PrepareBreak(brk)
 			' ValueCount is set by PrepareBreak. A break is written only when ValueCount is 0, or
 			' 1 with a positive CharsPerPage.
-			If ValueCount = 0 Or (ValueCount = 1 And PrintState.CharsPerPage > 0) Then
+			If ValueCount = 0 Or (ValueCount = 1 And PrintState.ResponseSortCode > 0) Then
 				Select Case TableState.Top
 					Case 0
 						BuildTableEntries(brk, TableState)
