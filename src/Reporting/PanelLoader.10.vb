@@ -269,9 +269,9 @@ Partial Module PanelLoader
         Xlsx = 3
     End Enum
 
-    Public Structure OutputState
-        Friend Rows As Integer
-        Friend Columns As Integer
+    Partial Public Structure OutputState
+        Friend RowCount As Integer
+        Friend ColumnCount As Integer
         Friend FirstRow As Integer
         Friend FirstColumn As Integer
         Friend ColumnWidths() As Single

@@ -166,7 +166,7 @@ Partial Public NotInheritable Class PanelFrm
 
 
                 For I As Integer = 1 To Spreadsheet(S).Sheets(0).ColumnCount
-                    Layout.Columns(I) = Spreadsheet(S).Sheets(0).Columns(I - 1).Width
+                    Layout.ColumnWidths(I) = Spreadsheet(S).Sheets(0).Columns(I - 1).Width
                 Next
                 PanelObjects(S).V(0) = BuildExportText(S)
 
@@ -377,7 +377,7 @@ Partial Public NotInheritable Class PanelFrm
                     Layout.MaxRows = 102
                     Layout.EndData = 3
                     Layout.MaxColumns = 101
-                    ReDim Layout.Columns(Layout.MaxColumns)
+                    ReDim Layout.ColumnWidths(Layout.MaxColumns)
                     Spreadsheet(Sheet).SuspendLayout()
                     Spreadsheet(Sheet).ScrollBarShowMax = True
                     .FrozenRowCount = 2
@@ -440,7 +440,7 @@ Partial Public NotInheritable Class PanelFrm
                     Layout.MaxRows = 101
                     Layout.EndData = 2
                     Layout.MaxColumns = 101
-                    ReDim Layout.Columns(Layout.MaxColumns)
+                    ReDim Layout.ColumnWidths(Layout.MaxColumns)
                     Spreadsheet(Sheet).SuspendLayout()
                     Spreadsheet(Sheet).ScrollBarShowMax = True
                     .FrozenRowCount = 1

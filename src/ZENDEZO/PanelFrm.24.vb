@@ -361,9 +361,9 @@ Partial Public Class PanelFrm
 						' narrows it to the stored range, selector and format.
 						Call PanelLoader.LoadTableData(.Value(iSet), ListV, True)
 						Col1 = 1
-						Col2 = ListV.NumCols
+						Col2 = ListV.ColumnCount
 						Row1 = 1
-						Row2 = ListV.NumRows
+						Row2 = ListV.RowCount
 						TmpStr2 = ""
 						FormatString = ""
 						For j1 = 1 To GlobalSettings.DefaultOptions.ColumnLength
