@@ -344,13 +344,13 @@ Partial Module ColorPalette
 
 #Region "Nested Type: AxisOptions"
 
-    Public Structure AxisOptions
-        Dim Rows As Integer
-        Dim Columns As Integer
-        Dim Depth As Integer
-        Dim FrontLines() As LegendStructures.LineStructure
-        Dim SideLines() As LegendStructures.LineStructure
-        Dim Lines() As LegendStructures.LineStructure
+    Partial Public Structure AxisOptions
+        Dim PrimaryCount As Integer
+        Dim SecondaryCount As Integer
+        Dim TertiaryCount As Integer
+        Dim PrimaryLines() As LegendStructures.LineStructure
+        Dim SecondaryLines() As LegendStructures.LineStructure
+        Dim TertiaryLines() As LegendStructures.LineStructure
     End Structure
 
 #End Region
@@ -366,14 +366,14 @@ Partial Module ColorPalette
 
 #Region "Nested Type: LegendItem"
 
-    Public Structure LegendItem
-        Dim Rows As Integer
-        Dim Columns As Integer
-        Dim Depth As Integer
-        Dim FrontGradients() As LegendStructures.GradientStructure
-        Dim SideGradients() As LegendStructures.GradientStructure
-        Dim LeftGradients() As LegendStructures.GradientStructure
-        Dim RightGradients() As LegendStructures.GradientStructure
+    Partial Public Structure LegendItem
+        Dim MaxGradientIndex As Integer
+        Dim MaxSecondaryIndex As Integer
+        Dim MaxTertiaryIndex As Integer
+        Dim Gradients() As LegendStructures.GradientStructure
+        Dim ScaleGradients() As LegendStructures.GradientStructure
+        Dim SecondaryGradients() As LegendStructures.GradientStructure
+        Dim TertiaryGradients() As LegendStructures.GradientStructure
     End Structure
 
 #End Region

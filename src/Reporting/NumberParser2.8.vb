@@ -209,11 +209,11 @@ Partial Module NumberParser2
                 Next index
 
             Case 2
-                For index = 1 To GlobalSettings.DefaultLegendItem.DefaultCount
+                For index = 1 To GlobalSettings.DefaultLegendItem.MaxSaturationIndex
                     section = StringTable.ReadString(566230)
                     key = StringTable.ReadString(565909) & Trim(CStr(index))
 
-                    SaveGradient(section, key, GlobalSettings.DefaultLegendItem.DefaultItems(index))
+                    SaveGradient(section, key, GlobalSettings.DefaultLegendItem.SaturationRowCounts(index))
                 Next index
         End Select
     End Sub

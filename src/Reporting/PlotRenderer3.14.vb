@@ -20,16 +20,16 @@ Namespace Reporting
 						' Stock gradients use the index itself, so 1 picks StockGradients(1); an
 						' index outside -1 to 70 matches no case and the passed gradient is drawn
 						' unchanged.
-						gradient = CType(GlobalSettings.DefaultLegendItem.StockGradients(gradientIndex).Clone, GradientStructure)
+						gradient = CType(GlobalSettings.DefaultLegendItem.Gradients(gradientIndex).Clone, GradientStructure)
 						NumberParser2.MoveGradientToFront(gradient)
 					Case 31 To 50 'Standard Colors -------------------------------------------------------------------------------
 						' Standard colours start at 31, so 31 maps to StandardColors(1) and 50 to
 						' StandardColors(20).
-						gradient = CType(GlobalSettings.DefaultLegendItem.StandardColors(gradientIndex - 30).Clone, GradientStructure)
+						gradient = CType(GlobalSettings.DefaultLegendItem.SecondaryGradients(gradientIndex - 30).Clone, GradientStructure)
 						NumberParser2.MoveGradientToFront(gradient)
 					Case 51 To 70 'Farpoint
 						' Index 51 maps to FarpointStyles(1) and 70 to FarpointStyles(20).
-						gradient = CType(GlobalSettings.DefaultLegendItem.FarpointStyles(gradientIndex - 50).Clone, GradientStructure)
+						gradient = CType(GlobalSettings.DefaultLegendItem.TertiaryGradients(gradientIndex - 50).Clone, GradientStructure)
 						NumberParser2.MoveGradientToFront(gradient)
 				End Select
 
@@ -282,10 +282,10 @@ Namespace Reporting
 					lineGroups.Group(lineGroups.Grp) = CType(GlobalSettings.XAxisOptions.StockLineStyles(styleIndex).Clone, LineStructure)
 					Call NumberParser2.MoveLineToFront(lineGroups)
 				Case 121 To 140 'Standard Colors
-					lineGroups.Group(lineGroups.Grp) = CType(GlobalSettings.XAxisOptions.StandardColors(styleIndex - 120).Clone, LineStructure)
+					lineGroups.Group(lineGroups.Grp) = CType(GlobalSettings.XAxisOptions.SecondaryLines(styleIndex - 120).Clone, LineStructure)
 					Call NumberParser2.MoveLineToFront(lineGroups)
 				Case 141 To 160
-					lineGroups.Group(lineGroups.Grp) = CType(GlobalSettings.XAxisOptions.FarpointStyles(styleIndex - 140).Clone, LineStructure)
+					lineGroups.Group(lineGroups.Grp) = CType(GlobalSettings.XAxisOptions.TertiaryLines(styleIndex - 140).Clone, LineStructure)
 					Call NumberParser2.MoveLineToFront(lineGroups)
 			End Select
 			Try
@@ -335,10 +335,10 @@ Namespace Reporting
 					lineGroups.Group(lineGroups.Grp) = CType(GlobalSettings.XAxisOptions.StockLineStyles(styleIndex).Clone, LineStructure)
 					Call NumberParser2.MoveLineToFront(lineGroups)
 				Case 121 To 140 'Standard Colors
-					lineGroups.Group(lineGroups.Grp) = CType(GlobalSettings.XAxisOptions.StandardColors(styleIndex - 120).Clone, LineStructure)
+					lineGroups.Group(lineGroups.Grp) = CType(GlobalSettings.XAxisOptions.SecondaryLines(styleIndex - 120).Clone, LineStructure)
 					Call NumberParser2.MoveLineToFront(lineGroups)
 				Case 141 To 160
-					lineGroups.Group(lineGroups.Grp) = CType(GlobalSettings.XAxisOptions.FarpointStyles(styleIndex - 140).Clone, LineStructure)
+					lineGroups.Group(lineGroups.Grp) = CType(GlobalSettings.XAxisOptions.TertiaryLines(styleIndex - 140).Clone, LineStructure)
 					Call NumberParser2.MoveLineToFront(lineGroups)
 			End Select
 

@@ -128,7 +128,7 @@ Partial Module PlotRenderer3
 
                 ' Secondary previews come right after the primary block. With 100 primary items,
                 ' secondary item 1 goes into B(101).
-                RenderLineBitmap(imageHeight, imageWidth, imageMargin, Color.LightGray, 1, GlobalSettings.XAxisOptions.SecondaryItems(secondaryIndex), button.DDWT.B(GlobalSettings.XAxisOptions.PrimaryCount + secondaryIndex).Image)
+                RenderLineBitmap(imageHeight, imageWidth, imageMargin, Color.LightGray, 1, GlobalSettings.XAxisOptions.SecondaryLines(secondaryIndex), button.DDWT.B(GlobalSettings.XAxisOptions.PrimaryCount + secondaryIndex).Image)
 
             Next
 
@@ -140,7 +140,7 @@ Partial Module PlotRenderer3
 
                 ' Tertiary previews follow both earlier blocks, at B(PrimaryCount + SecondaryCount
                 ' + n). The three counts together must not exceed the 160 slots set above.
-                RenderLineBitmap(imageHeight, imageWidth, imageMargin, Color.LightGray, 1, GlobalSettings.XAxisOptions.TertiaryItems(tertiaryIndex), button.DDWT.B(GlobalSettings.XAxisOptions.PrimaryCount + GlobalSettings.XAxisOptions.SecondaryCount + tertiaryIndex).Image)
+                RenderLineBitmap(imageHeight, imageWidth, imageMargin, Color.LightGray, 1, GlobalSettings.XAxisOptions.TertiaryLines(tertiaryIndex), button.DDWT.B(GlobalSettings.XAxisOptions.PrimaryCount + GlobalSettings.XAxisOptions.SecondaryCount + tertiaryIndex).Image)
 
             Next
 

@@ -214,11 +214,11 @@ Partial Module PlotRenderer3
 					ApplyLineStyle(e, .Fill, .Style, .Transparency)
 				End With
 			Case 121 To 140
-				With GlobalSettings.XAxisOptions.SecondaryItems(d - GlobalSettings.XAxisOptions.PrimaryCount)
+				With GlobalSettings.XAxisOptions.SecondaryLines(d - GlobalSettings.XAxisOptions.PrimaryCount)
 					ApplyLineStyle(e, .Fill, .Style, .Transparency)
 				End With
 			Case 141 To 160
-				With GlobalSettings.XAxisOptions.TertiaryItems(d - GlobalSettings.XAxisOptions.PrimaryCount - GlobalSettings.XAxisOptions.SecondaryCount)
+				With GlobalSettings.XAxisOptions.TertiaryLines(d - GlobalSettings.XAxisOptions.PrimaryCount - GlobalSettings.XAxisOptions.SecondaryCount)
 					ApplyLineStyle(e, .Fill, .Style, .Transparency)
 				End With
 		End Select
