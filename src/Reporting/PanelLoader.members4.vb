@@ -33,10 +33,13 @@ Partial Module PanelLoader
         Friend NonZeroValue() As Single
 
         ''' <summary>The panel code's name for ColumnCount.</summary>
-        Friend ReadOnly Property ColCount As Integer
+        Friend Property ColCount As Integer
             Get
                 Return ColumnCount
             End Get
+            Set(value As Integer)
+                ColumnCount = value
+            End Set
         End Property
 
         ''' <summary>LoadTableData's name for the Cells grid.</summary>

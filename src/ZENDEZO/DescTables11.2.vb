@@ -150,7 +150,7 @@ Partial Public NotInheritable Class DescTables11
 			Select Case PrintState.StatCodes(i)
 				Case 1
 					PrintState.StatCodes(i) = -PrintState.StatCodes(i)
-					PrintState.InsideCount = PrintState.InsideCount + 1
+					PrintState.NegatedCount = PrintState.NegatedCount + 1
 			End Select
 		Next
 
