@@ -1467,7 +1467,7 @@ Module RegressionModule
 	''' Assignment copies Minimum, Maximum and Label independently, but Points still refers to the
 	''' same array.
 	''' </summary>
-	Public Structure Segment
+	Partial Public Structure Segment
 		Public Points() As MomentAccumulator
 		Public Minimum As MomentAccumulator
 		Public Maximum As MomentAccumulator
@@ -1476,7 +1476,7 @@ Module RegressionModule
 	''' <summary>
 	''' This holds only Double fields, so plain assignment already gives a fully independent copy.
 	''' </summary>
-	Public Structure MomentAccumulator
+	Partial Public Structure MomentAccumulator
 		Public Value01 As Double
 		Public Value02 As Double
 		Public Value03 As Double

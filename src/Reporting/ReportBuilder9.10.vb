@@ -12,7 +12,7 @@ Partial Friend NotInheritable Class ReportBuilder9
 		Call AutoReportModule.Invoke(StringTable.ReadString(894828), 0, StringTable.ReadString(848905), 0, StringTable.ReadString(848905), 0, StringTable.ReadString(848905), 0, StringTable.ReadString(848905), 0, FileName, 0, HeTestOptions)
 		' Example: means of 100 and 120 give MidPoint 110; with OuterPercent 20, Epsilon becomes
 		' 22 when DegreesOfFreedom is nonzero.
-		MidPoint = (Curves(1).Periods(1).Mean + Curves(2).Periods(2).Mean) / 2
+		MidPoint = (Curves(1).Points(1).Mean + Curves(2).Points(2).Mean) / 2
 		' When nonzero, the percents are scaled by MidPoint; otherwise they are used as raw
 		' values.
 		If DegreesOfFreedom Then

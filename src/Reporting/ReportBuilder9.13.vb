@@ -37,7 +37,7 @@ Namespace Reporting
             ' Average of the two cells, for example (10 + 20) / 2 = 15. With DegreesOfFreedom
             ' nonzero the percentages scale it, so OuterPercent 5 gives Epsilon 0.75. Otherwise
             ' the percentages are used as they are.
-            MidPoint = (Curves(1).Cell(1).Number + Curves(2).Cell(2).Number) / 2
+            MidPoint = (Curves(1).Points(1).Mean + Curves(2).Points(2).Mean) / 2
             If DegreesOfFreedom <> 0 Then
                 Epsilon = MidPoint * (OuterPercent / 100)
                 InnerValue = MidPoint * (BottomPercent / 100)
@@ -147,7 +147,7 @@ Namespace Reporting
             End If
             ' The tie summary is added only when both groups have tied ranks and ColumnWidth is
             ' nonzero.
-            If Curves(1).SumRanks.TieRank > 0 And Curves(2).SumRanks.TieRank > 0 And ColumnWidth <> 0 Then
+            If Curves(1).Minimum.Count > 0 And Curves(2).Minimum.Count > 0 And ColumnWidth <> 0 Then
                 ReDim _messageParts(1)
                 _messageParts(1) = StringTable.ReadString(1004943)
                 _messageParts(1) &= StringTable.ReadString(1006834)
@@ -170,8 +170,8 @@ Namespace Reporting
                 ' empty.
                 _messageParts(1) = ListSamples.ReplaceWithFallback(_messageParts(1), StringTable.ReadString(1007594), testName, "")
 
-                _messageParts(1) = ListSamples.ReplaceWithFallback(_messageParts(1), StringTable.ReadString(997894), CStr(Curves(1).SumRanks.TieRank), StringTable.ReadString(5922))
-                _messageParts(1) = ListSamples.ReplaceWithFallback(_messageParts(1), StringTable.ReadString(997903), CStr(Curves(2).SumRanks.TieRank), StringTable.ReadString(5922))
+                _messageParts(1) = ListSamples.ReplaceWithFallback(_messageParts(1), StringTable.ReadString(997894), CStr(Curves(1).Minimum.Count), StringTable.ReadString(5922))
+                _messageParts(1) = ListSamples.ReplaceWithFallback(_messageParts(1), StringTable.ReadString(997903), CStr(Curves(2).Minimum.Count), StringTable.ReadString(5922))
 
                 _messageParts(1) = ListSamples.ReplaceWithFallback(_messageParts(1), StringTable.ReadString(566928), Format(ResidualValue, ""), "")
                 _messageParts(1) = ListSamples.ReplaceWithFallback(_messageParts(1), StringTable.ReadString(912192), ListSamples.FormatNumberValue(upperProb, ValueFormat), "")
