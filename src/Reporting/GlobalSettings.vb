@@ -511,7 +511,7 @@ Namespace Reporting
 
         Public RegistrationEmail As String
 
-        Public CurrentUserInfo As Reporting2.ResultPoint
+        Public CurrentUserInfo As Reporting2.UserInfo
 
         Public PageWidth As Integer
 

@@ -1357,8 +1357,8 @@ Module ScatterPlot3DModule
       ApplyInputToPlot(SPL, plt3dType, plt3dChart)
       ChartBuilder.FitChartToContent(plt3dType.PlotData, plt3dType.Legend, plt3dType.PlotWidth, plt3dType.PlotHeight, plt3dChart, True)
 
-      Dim hRes As Integer = CInt(GlobalSettings.CurrentUserInfo.ModulePlotXSize)
-      Dim vRes As Integer = CInt(GlobalSettings.CurrentUserInfo.ModulePlotYSize)
+      Dim hRes As Integer = CInt(GlobalSettings.CurrentUserInfo.DpiX)
+      Dim vRes As Integer = CInt(GlobalSettings.CurrentUserInfo.DpiY)
       Dim Height As Integer = plt3dType.PlotHeight
       Dim Width As Integer = plt3dType.PlotWidth
       ' A nonzero LineWidth makes the export four times larger in both pixel size and resolution.

@@ -104,7 +104,7 @@ Partial Public NotInheritable Class BarChart3DFrm
             GetSplitContainer().Panel1MinSize = GlobalSettings.DefaultUpdateCheckDays
             GetSplitContainer().Panel2MinSize = 0
 
-            If GlobalSettings.CurrentUserInfo.AutoSnapshotOnResize Then
+            If GlobalSettings.CurrentUserInfo.IsScaled Then
                 'We are doing the snapshots so we need to adjust the shape and the panel size.
                 rectangleShape1.Location = New System.Drawing.Point(ImageFactory.ScaleX(rectangleShape1.Left), ImageFactory.[Get](rectangleShape1.Top) + 1)
                 rectangleShape1.Size = New System.Drawing.Size(ImageFactory.ScaleX(rectangleShape1.Width), ImageFactory.[Get](rectangleShape1.Height))

@@ -117,7 +117,7 @@ Partial Public NotInheritable Class BoxPlotFrm
             Panel133.Height = Panel06.Height
 
             'When this form is not being called repeatedly, this code is called.
-            If GlobalSettings.CurrentUserInfo.UseScaling Then
+            If GlobalSettings.CurrentUserInfo.IsScaled Then
                 RectangleShape.Location = New System.Drawing.Point(ImageFactory.ScaleX(RectangleShape.Left), ImageFactory.ScaleY(RectangleShape.Top) + 1)
 
                 RectangleShape.Size = New System.Drawing.Size(ImageFactory.ScaleX(RectangleShape.Width), ImageFactory.ScaleY(RectangleShape.Height))

@@ -99,7 +99,7 @@ Partial Public NotInheritable Class CFPlotFrm
             SplitLayout.IsSplitterFixed = False
             SplitLayout.Panel1MinSize = GlobalSettings.DefaultUpdateCheckDays
             SplitLayout.Panel2MinSize = 0
-            If GlobalSettings.CurrentUserInfo.IsComputerMinOS Then
+            If GlobalSettings.CurrentUserInfo.IsScaled Then
                 RectangleShape1.Location = New System.Drawing.Point(ImageFactory.ScaleX(RectangleShape1.Left), ImageFactory.[Get](RectangleShape1.Top) + 1)
                 RectangleShape1.Size = New System.Drawing.Size(ImageFactory.ScaleX(RectangleShape1.Width), ImageFactory.[Get](RectangleShape1.Height))
                 ImageFactory.AdjustFormHeight(Me, ComboBoxNC31.Height + 2)

@@ -33,7 +33,7 @@ Partial Public NotInheritable Class DataEntryToolFrm
         ' The form instance is reused across showings, so the first Load builds the sheet and
         ' later Loads only rebuild it when the field layout has changed since the last close.
         If Not _isInitialized Then
-            If Reporting.GlobalSettings.CurrentUserInfo.DebugMode Then
+            If Reporting.GlobalSettings.CurrentUserInfo.IsScaled Then
                 Call Reporting.ImageFactory.ShowForm(Me, True)
             End If
 

@@ -128,7 +128,7 @@ Partial Public NotInheritable Class DblDendroFrm
             GetContentSplitter().Panel2MinSize = 0
 
 
-            If (GlobalSettings.CurrentUserInfo.bModifyDefaultDisabled) Then
+            If (GlobalSettings.CurrentUserInfo.IsScaled) Then
                 ' With modify-default disabled, the rectangle moves down one pixel and the form
                 ' grows by the combo box height plus 2.
                 RectangleShape17.Location = New System.Drawing.Point(ImageFactory.SafeInteger(RectangleShape17.Left), ImageFactory.Get(RectangleShape17.Top) + 1)

@@ -285,7 +285,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
       SplitContainer1.Panel1MinSize = GlobalSettings.DefaultUpdateCheckDays
       SplitContainer1.Panel2MinSize = 0
 
-      If GlobalSettings.CurrentUserInfo.isMultipleAreaDWS Then
+      If GlobalSettings.CurrentUserInfo.IsScaled Then
         Shape1.Location = _
           New Point(ImageFactory.ScaleX(Shape1.Left), _
                     ImageFactory.ScaleY(Shape1.Top) + 1)

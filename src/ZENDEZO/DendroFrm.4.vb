@@ -197,7 +197,7 @@ Partial Public NotInheritable Class DendroFrm
             ContentSplitter.Panel1MinSize = GlobalSettings.DefaultUpdateCheckDays
             ContentSplitter.Panel2MinSize = 0
 
-            If GlobalSettings.CurrentUserInfo.LogoFlag Then
+            If GlobalSettings.CurrentUserInfo.IsScaled Then
 
                 RectangleBorder.Location = New Point(ImageFactory.ScaleValue(RectangleBorder.Left), ImageFactory.Get(RectangleBorder.Top) + 1)
                 RectangleBorder.Size = New Size(ImageFactory.ScaleValue(RectangleBorder.Width), ImageFactory.Get(RectangleBorder.Height))

@@ -47,7 +47,7 @@ Public NotInheritable Class EditNameDescFrm
         ' The labels size themselves to their captions, so this must run after the captions are
         ' set. The box starts past the wider label, e.g. 8 + Max(46, 76) + 5 = 89.
         TB_Name.Left = Label_Name.Left + Reporting.SpecialFunctions.Max(Label_Name.Width, Label_Description.Width) + TB_Name.Margin.Right
-        If Reporting.GlobalSettings.CurrentUserInfo.CaptionsFlag Then
+        If Reporting.GlobalSettings.CurrentUserInfo.IsScaled Then
             TB_Name.Left += Reporting.ImageFactory.ScaleX(15)
         End If
         TB_Description.Left = TB_Name.Left
@@ -83,7 +83,7 @@ Public NotInheritable Class EditNameDescFrm
         ' With a single label, the box follows that label's right edge, which depends on the
         ' caption set above.
         TB_Name.Left = Label_Name.Right + TB_Name.Margin.Left
-        If Reporting.GlobalSettings.CurrentUserInfo.CaptionsFlag Then
+        If Reporting.GlobalSettings.CurrentUserInfo.IsScaled Then
             TB_Name.Left += Reporting.ImageFactory.ScaleX(15)
         End If
         Me.Width = Me.PanelFormBack1.Padding.Left + TB_Name.Left + TB_Name.Width + 2 * Label_Name.Left + Me.PanelFormBack1.Padding.Right

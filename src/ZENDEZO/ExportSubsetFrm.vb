@@ -42,7 +42,7 @@ Public Class ExportSubsetFrm
         ImageFactory.RENLEVOPixelsInitialize(Me, False)
         ChartHelpers.AlignFormTo(3, GrdFrm, Me)
 
-        If GlobalSettings.CurrentUserInfo.HighResolutionMode Then
+        If GlobalSettings.CurrentUserInfo.IsScaled Then
             Btn_VarSel.Image = ImageFactory.RENLEVOLoadHighResIcon(Btn_VarSel.Image, 1, True)
         End If
 

@@ -138,7 +138,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
         ActionButton.Image = ImageFactory.ScaleImage(ActionButton.Image, 0.7, True)
         ApplyButton.Image = ActionButton.Image
 
-        If GlobalSettings.CurrentUserInfo.IsRENLEVOForm Then
+        If GlobalSettings.CurrentUserInfo.IsScaled Then
             ImageFactory.PromptThemeForm(Me, False)
             MainSplitContainer.SplitterDistance = ImageFactory.PromptResizeSplitLocations(MainSplitContainer.SplitterDistance)
             HighlightButton.Image = ImageFactory.ScaleImage(HighlightButton.Image, 1, True)

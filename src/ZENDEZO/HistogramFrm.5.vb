@@ -169,7 +169,7 @@ Partial Public NotInheritable Class HistogramFrm
             SplitContainer53.Panel2MinSize = 0
 
             'Is the user using a wide font?
-            If GlobalSettings.CurrentUserInfo.IsWideFont Then
+            If GlobalSettings.CurrentUserInfo.IsScaled Then
                 'The user is using a wide font, widen the rectangle shape
                 RectangleShape.Location = New Point(ImageFactory.ScaleX(RectangleShape.Left), ImageFactory.ScaleY(RectangleShape.Top) + 1)
                 RectangleShape.Size = New Size(ImageFactory.ScaleX(RectangleShape.Width), ImageFactory.ScaleY(RectangleShape.Height))

@@ -10,7 +10,7 @@ Partial Public NotInheritable Class OddsRatioFrm
         If Not _isLoaded Then
             ResetInputs()
             ToolTipHelper.SetToolTips(InfoToolTip, Me)
-            If GlobalSettings.CurrentUserInfo.ScaleForDpi Then
+            If GlobalSettings.CurrentUserInfo.IsScaled Then
                 ImageFactory.ScaleFormForDpi(Me, True)
             End If
             HelpButton.Image = ImageFactory.GetScaledImage(ImageResources.Procs_Favorites_Add, 0.9, True)

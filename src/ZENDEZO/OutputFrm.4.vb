@@ -9,7 +9,7 @@ Partial Public NotInheritable Class OutputFrm
     ''' and Back is shown. Otherwise controls are shifted to fill the gaps left by hidden buttons.
     ''' </summary>
     Private Sub ApplyDpiLayout()
-        If GlobalSettings.CurrentUserInfo.ScaleImagesForDpi Then
+        If GlobalSettings.CurrentUserInfo.IsScaled Then
             RecentButton.Image = ImageFactory.ResizeImageForDPI(RecentButton.Image, 1, True)
             FavoritesButton.Image = ImageFactory.ResizeImageForDPI(FavoritesButton.Image, 1, True)
             CurrentButton.Image = ImageFactory.ResizeImageForDPI(CurrentButton.Image, 1, True)

@@ -64,7 +64,7 @@ Partial Public NotInheritable Class PasswordForm
 		Trv_MainTree.ImageList.TransparentColor = Color.WhiteSmoke
 		' At any DPI other than 96 the tree images are scaled from 22; at 96 they stay fixed at
 		' 16x16.
-		If GlobalSettings.CurrentUserInfo.CurrentDPI <> 96 Then
+		If GlobalSettings.CurrentUserInfo.DpiX <> 96 Then
 			Trv_MainTree.ImageList.ImageSize = New Size(ImageFactory.P_93_ScaleInt(22), ImageFactory.[Get](22))
 		Else
 			Trv_MainTree.ImageList.ImageSize = New Size(16, 16)

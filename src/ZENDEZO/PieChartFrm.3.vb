@@ -106,7 +106,7 @@ Partial Public NotInheritable Class PieChartFrm
             SplitContainerFirst.IsSplitterFixed = False
             SplitContainerFirst.Panel1MinSize = GlobalSettings.DefaultUpdateCheckDays
             SplitContainerFirst.Panel2MinSize = 0
-            If GlobalSettings.CurrentUserInfo.ErrBars Then
+            If GlobalSettings.CurrentUserInfo.IsScaled Then
                 RectangleShape1.Location = New System.Drawing.Point(ImageFactory.ScaleDpi(RectangleShape1.Left), ImageFactory.Get(RectangleShape1.Top) + 1)
                 RectangleShape1.Size = New System.Drawing.Size(ImageFactory.ScaleDpi(RectangleShape1.Width), ImageFactory.Get(RectangleShape1.Height))
                 ImageFactory.OffsetTop(Me, ComboBox06.Height + 2)

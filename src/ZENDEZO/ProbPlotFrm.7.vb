@@ -105,7 +105,7 @@ Partial Public NotInheritable Class ProbPlotFrm
       SplitContainer01.Panel1MinSize = GlobalSettings.DefaultUpdateCheckDays
       SplitContainer01.Panel2MinSize = 0
 
-      If GlobalSettings.CurrentUserInfo.ProbPlot Then
+      If GlobalSettings.CurrentUserInfo.IsScaled Then
         Dim prnPoint As System.Drawing.Point = New Point(ImageFactory.ScaleValue(RectangleShape1.Left), ImageFactory.[Get](RectangleShape1.Top) + 1)
         RectangleShape1.Location = prnPoint
         Dim prnSize As System.Drawing.Size = New Size(ImageFactory.ScaleValue(RectangleShape1.Width), ImageFactory.[Get](RectangleShape1.Height))

@@ -156,7 +156,7 @@ Partial Public NotInheritable Class RosePlotFrm
             GetMainSplitContainer2().Panel2MinSize = 0
 
             'Set up graph box size
-            If GlobalSettings.CurrentUserInfo.InteractivePictureBox Then
+            If GlobalSettings.CurrentUserInfo.IsScaled Then
                 OutlineShape.Location = New System.Drawing.Point(ImageFactory.IR(OutlineShape.Left), ImageFactory.[Get](OutlineShape.Top) + 1)
                 OutlineShape.Size = New System.Drawing.Size(ImageFactory.IR(OutlineShape.Width), ImageFactory.[Get](OutlineShape.Height))
                 Call ImageFactory.SetFormHeight(Me, GetComboBoxSlot048().Height + 2)

@@ -108,7 +108,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
             GetMainSplitContainer().IsSplitterFixed = False
             GetMainSplitContainer().Panel1MinSize = GlobalSettings.DefaultUpdateCheckDays
             GetMainSplitContainer().Panel2MinSize = 0
-            If GlobalSettings.CurrentUserInfo.UseInfoPanel Then
+            If GlobalSettings.CurrentUserInfo.IsScaled Then
                 RectangleShape1.Location = New Point(ImageFactory.ScaleValue(RectangleShape1.Left), ImageFactory.Get(RectangleShape1.Top) + 1)
                 RectangleShape1.Size = New System.Drawing.Size(ImageFactory.ScaleValue(RectangleShape1.Width), ImageFactory.Get(RectangleShape1.Height))
                 ImageFactory.SetControlHeight(Me, GetComboBox8().Height + 2)

@@ -104,7 +104,7 @@ Namespace ZENDEZO
             SplitContainer01.IsSplitterFixed = False
             SplitContainer01.Panel1MinSize = GlobalSettings.DefaultUpdateCheckDays
             SplitContainer01.Panel2MinSize = 0
-            If GlobalSettings.CurrentUserInfo.ShowMessage Then
+            If GlobalSettings.CurrentUserInfo.IsScaled Then
                 Dim locpoint As New Point(ImageFactory.ScaleX(GetShape1().Left), ImageFactory.Get(GetShape1().Top) + 1)
                 GetShape1().Location = locpoint
                 Dim locsize As New Size(ImageFactory.ScaleX(GetShape1().Width), ImageFactory.Get(GetShape1().Height))

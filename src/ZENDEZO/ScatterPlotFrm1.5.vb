@@ -163,7 +163,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
             GetSplitContainer1().Panel1MinSize = GlobalSettings.DefaultUpdateCheckDays
             GetSplitContainer1().Panel2MinSize = 0
 
-            If GlobalSettings.CurrentUserInfo.AdjustShapes Then
+            If GlobalSettings.CurrentUserInfo.IsScaled Then
                 PlotAreaShape.Location = New Point(ImageFactory.ScaleX(PlotAreaShape.Left), ImageFactory.ScaleY(PlotAreaShape.Top) + 1)
                 PlotAreaShape.Size = New Size(ImageFactory.ScaleX(PlotAreaShape.Width), ImageFactory.ScaleY(PlotAreaShape.Height))
                 ImageFactory.AdjustCaptionOffset(Me, ComboBox09().Height + 2)

@@ -130,7 +130,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
             SplitContainer01.IsSplitterFixed = False
             SplitContainer01.Panel1MinSize = GlobalSettings.DefaultUpdateCheckDays
             SplitContainer01.Panel2MinSize = 0
-            If GlobalSettings.CurrentUserInfo.ConstrainSize Then
+            If GlobalSettings.CurrentUserInfo.IsScaled Then
                 ' The top position gets one extra pixel after scaling.
                 rectangleShape1.Location = New System.Drawing.Point(ImageFactory.ScaleX(rectangleShape1.Left), ImageFactory.Get(rectangleShape1.Top) + 1)
                 rectangleShape1.Size = New System.Drawing.Size(ImageFactory.ScaleX(rectangleShape1.Width), ImageFactory.Get(rectangleShape1.Height))

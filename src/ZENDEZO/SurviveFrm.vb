@@ -21,7 +21,7 @@ Partial Public NotInheritable Class SurviveFrm
         ' Setup runs only on the first load. _isModified is still set on every load.
         If Not _isLoaded Then
 
-            If Reporting.GlobalSettings.CurrentUserInfo.IsMaximized Then
+            If Reporting.GlobalSettings.CurrentUserInfo.IsScaled Then
                 Reporting.ImageFactory.MaximizeForm(Me, True)
             End If
 

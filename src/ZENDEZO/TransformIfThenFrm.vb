@@ -35,7 +35,7 @@ Public NotInheritable Class TransformIfThenFrm
 
   Private Sub Form_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-    If GlobalSettings.CurrentUserInfo.View1024x768 Then
+    If GlobalSettings.CurrentUserInfo.IsScaled Then
       ImageFactory.PrepareForm(Me, True)
       RenameResultVarButton.Top = ResultVarTextBox.Top - 1
       RenameResultVarButton.Height = ResultVarTextBox.Height + 2

@@ -309,7 +309,7 @@ Partial Public NotInheritable Class VarSelFrm
 		tmpStrippedString = Replace(tmpString, StringTable.ReadString(195739), "")
 		tmpRowHeaderString = StringTable.ReadString(50523) & CStr(index + 1)
 		theHeight = eventArgs.Bounds.Y + offsetY
-		If GlobalSettings.CurrentUserInfo.FixedDisplayText Then
+		If GlobalSettings.CurrentUserInfo.IsScaled Then
 			theHeight += 1
 		End If
 

@@ -110,7 +110,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
             ContentSplit.Panel1MinSize = GlobalSettings.DefaultUpdateCheckDays
             ContentSplit.Panel2MinSize = 0
             Panel26.Height = PanelNC6.Height
-            If GlobalSettings.CurrentUserInfo.UseSizeOleObject Then
+            If GlobalSettings.CurrentUserInfo.IsScaled Then
                 RectangleShape.Location = New Point(ImageFactory.ScaleX(RectangleShape.Left), ImageFactory.Get(RectangleShape.Top) + 1)
                 RectangleShape.Size = New Size(ImageFactory.ScaleX(RectangleShape.Width), ImageFactory.Get(RectangleShape.Height))
                 SpinBox50.Left = Label483.Right + 2
