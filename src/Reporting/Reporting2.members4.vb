@@ -129,5 +129,28 @@ Partial Module Reporting2
         End Property
     End Structure
 
+    ''' <summary>
+    ''' The screen settings the program keeps for the current user (GlobalSettings.CurrentUserInfo):
+    ''' Startup fills the DPI, the scale against the 120-DPI base, and IsScaled when the screen
+    ''' differs from that base; the forms rescale their shapes and controls when IsScaled is set.
+    ''' </summary>
+    Structure UserInfo
+        Dim BaseDpiX As Single
+        Dim BaseDpiY As Single
+        Dim DpiX As Single
+        Dim DpiY As Single
+        Dim ScaleX As Double
+        Dim ScaleY As Double
+        Dim IsScaled As Boolean
+        Dim ScreenTwipsPerInchX As Single
+        Dim ScreenTwipsPerInchY As Single
+        Dim PageWidth As Single
+        ReadOnly Property IsHighDpi As Boolean
+            Get
+                Return IsScaled
+            End Get
+        End Property
+    End Structure
+
 End Module
 End Namespace
