@@ -18,16 +18,16 @@ Namespace Reporting
             With Sample
                 .EndRelease.Count = CDbl(V(VarName(1).Var.VarNo))
                 If .EndRelease.Count < 2 Then NumMiss = NumMiss + 1
-                .EndRelease.Y = CDbl(V(VarName(2).Var.VarNo))
-                If .EndRelease.Y = -1.7E+308 Then NumMiss = NumMiss + 1
-                .EndRelease.N = CDbl(V(VarName(3).Var.VarNo))
-                If .EndRelease.N <= 0 Then NumMiss = NumMiss + 1
+                .EndRelease.Mean = CDbl(V(VarName(2).Var.VarNo))
+                If .EndRelease.Mean = -1.7E+308 Then NumMiss = NumMiss + 1
+                .EndRelease.StdDev = CDbl(V(VarName(3).Var.VarNo))
+                If .EndRelease.StdDev <= 0 Then NumMiss = NumMiss + 1
                 .StartRelease.Count = CDbl(V(VarName(4).Var.VarNo))
                 If .StartRelease.Count < 2 Then NumMiss = NumMiss + 1
-                .StartRelease.Y = CDbl(V(VarName(5).Var.VarNo))
-                If .StartRelease.Y = -1.7E+308 Then NumMiss = NumMiss + 1
-                .StartRelease.N = CDbl(V(VarName(6).Var.VarNo))
-                If .StartRelease.N <= 0 Then NumMiss = NumMiss + 1
+                .StartRelease.Mean = CDbl(V(VarName(5).Var.VarNo))
+                If .StartRelease.Mean = -1.7E+308 Then NumMiss = NumMiss + 1
+                .StartRelease.StdDev = CDbl(V(VarName(6).Var.VarNo))
+                If .StartRelease.StdDev <= 0 Then NumMiss = NumMiss + 1
             End With
         End Sub
 

@@ -314,20 +314,20 @@ Module ForestPlotUtils
 
             rows(rowIndex).Cycle = 1
 
-            rows(rowIndex).EndData.Breadth = rows(rowIndex).EndData.StartRelease.Camber + rows(rowIndex).EndData.EndRelease.Camber - 2
+            rows(rowIndex).EndData.Breadth = rows(rowIndex).EndData.StartRelease.Count + rows(rowIndex).EndData.EndRelease.Count - 2
             rows(rowIndex).EndData.Distance = rows(rowIndex).EndData.EndRelease.Mean - rows(rowIndex).EndData.StartRelease.Mean
 
-            If rows(rowIndex).EndData.EndRelease.Camber >= 1 And rows(rowIndex).EndData.StartRelease.Camber >= 1 And rows(rowIndex).EndData.Breadth >= 1 Then
+            If rows(rowIndex).EndData.EndRelease.Count >= 1 And rows(rowIndex).EndData.StartRelease.Count >= 1 And rows(rowIndex).EndData.Breadth >= 1 Then
                 ' Abs makes the t multiplier positive whichever tail ComputeQuantile returns for
                 ' Span/2.
                 rows(rowIndex).EndData.Shift = Math.Abs(DistributionFunctions.ComputeQuantile(settings.Span / 2,
                                                                                              rows(rowIndex).EndData.Breadth))
 
-                rows(rowIndex).EndData.Height = ((rows(rowIndex).EndData.EndRelease.Camber - 1) * (rows(rowIndex).EndData.EndRelease.Pitch ^ 2) +
-                                                 (rows(rowIndex).EndData.StartRelease.Camber - 1) * (rows(rowIndex).EndData.StartRelease.Pitch ^ 2))
+                rows(rowIndex).EndData.Height = ((rows(rowIndex).EndData.EndRelease.Count - 1) * (rows(rowIndex).EndData.EndRelease.StdDev ^ 2) +
+                                                 (rows(rowIndex).EndData.StartRelease.Count - 1) * (rows(rowIndex).EndData.StartRelease.StdDev ^ 2))
 
                 rows(rowIndex).EndData.Height = rows(rowIndex).EndData.Height / rows(rowIndex).EndData.Breadth
-                rows(rowIndex).EndData.Height = rows(rowIndex).EndData.Height * ((1 / (rows(rowIndex).EndData.EndRelease.Camber) + (1 / rows(rowIndex).EndData.StartRelease.Camber)))
+                rows(rowIndex).EndData.Height = rows(rowIndex).EndData.Height * ((1 / (rows(rowIndex).EndData.EndRelease.Count) + (1 / rows(rowIndex).EndData.StartRelease.Count)))
 
                 ' Example n_end=10 with SD 2 and n_start=12 with SD 3: df = 20, pooled variance
                 ' (9·4 + 11·9)/20 = 6.75, times (1/10 + 1/12) ≈ 1.2375, giving SE ≈ 1.112.
@@ -484,13 +484,13 @@ Module ForestPlotUtils
 
                             Case 1
 
-                                .EndData.EndRelease.Camber = values(settings.Factors(1).Var.VarNo)
+                                .EndData.EndRelease.Count = values(settings.Factors(1).Var.VarNo)
                                 .EndData.EndRelease.Mean = values(settings.Factors(2).Var.VarNo)
-                                .EndData.EndRelease.Pitch = values(settings.Factors(3).Var.VarNo)
-                                .EndData.StartRelease.Camber = values(settings.Factors(4).Var.VarNo)
+                                .EndData.EndRelease.StdDev = values(settings.Factors(3).Var.VarNo)
+                                .EndData.StartRelease.Count = values(settings.Factors(4).Var.VarNo)
                                 .EndData.StartRelease.Mean = values(settings.Factors(5).Var.VarNo)
-                                .EndData.StartRelease.Pitch = values(settings.Factors(6).Var.VarNo)
-                                .BaseValue = .EndData.StartRelease.Camber + .EndData.EndRelease.Camber
+                                .EndData.StartRelease.StdDev = values(settings.Factors(6).Var.VarNo)
+                                .BaseValue = .EndData.StartRelease.Count + .EndData.EndRelease.Count
 
                             Case 2
 
