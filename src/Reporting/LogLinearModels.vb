@@ -364,9 +364,15 @@ Module LogLinearModels
     Public Class MTermType
     End Class
 
-    ''' <summary>A column record the normality and meta-analysis parts declare; no member of it is read.</summary>
-    Public Class ColumnRecord
-    End Class
+    ''' <summary>
+    ''' One group's summary in a meta-analysis row (BeamEndData's start and end groups): the
+    ''' sample size, mean and standard deviation read from the data columns.
+    ''' </summary>
+    Public Structure ColumnRecord
+        Public Count As Double
+        Public Mean As Double
+        Public StdDev As Double
+    End Structure
 
     ''' <summary>One knot of a density trace.</summary>
     Public Structure DataCell
