@@ -88,15 +88,15 @@ Namespace Reporting
 
             j = 0
             For k = 1 To _options.Delay
-                If (_rows(k).EndData.StartRelease.Y <> -1.7E+308) And (_rows(k).EndData.EndRelease.Y <> -1.7E+308) Then
+                If (_rows(k).EndData.StartRelease.Mean <> -1.7E+308) And (_rows(k).EndData.EndRelease.Mean <> -1.7E+308) Then
                     j = j + 1
                     With PlotArray(j)
                         .F = 1
                         .Group = _rows(k).Revision
                         .Text = _rows(k).Stage.ToString()
                         .W = 1
-                        .X = _rows(k).EndData.StartRelease.Y
-                        .Y = _rows(k).EndData.EndRelease.Y
+                        .X = _rows(k).EndData.StartRelease.Mean
+                        .Y = _rows(k).EndData.EndRelease.Mean
                         .Z = _rows(k).BaseValue
                     End With
                 End If
