@@ -70,5 +70,14 @@ Partial Module ColorPalette
         End Property
     End Structure
 
+    Partial Public Structure BorderStyle2
+        ' The form background the dialogs paint themselves with.
+        ReadOnly Property FormBackColor As System.Drawing.Color
+            Get
+                Return BackColor
+            End Get
+        End Property
+    End Structure
+
 End Module
 End Namespace

@@ -227,15 +227,15 @@ Partial Module ColorPalette
 
 #Region "Nested Type: BorderStyle2"
 
-    Public Structure BorderStyle2
-        Dim StartColor As System.Drawing.Color
-        Dim EndColor As System.Drawing.Color
-        Dim Rows As Integer
-        Dim Columns As Integer
-        Dim Depth As Integer
-        Dim RowValues() As Integer
-        Dim ColumnValues() As Integer
-        Dim Cells() As Integer
+    Partial Public Structure BorderStyle2
+        Dim BackColor As System.Drawing.Color
+        Dim ForeColor As System.Drawing.Color
+        Dim ColorCount As Integer
+        Dim MaxHueIndex As Integer
+        Dim MaxSaturationIndex As Integer
+        Dim Colors() As Integer
+        Dim HueRowCounts() As Integer
+        Dim SaturationRowCounts() As Integer
     End Structure
 
 #End Region

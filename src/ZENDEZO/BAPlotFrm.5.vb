@@ -154,7 +154,7 @@ Partial Public NotInheritable Class BAPlotFrm
         Button98.Image = ImageFactory.ScaleImage(Button98.Image, 0.7, False)
         InitializeControls()
 
-        BackColor = GlobalSettings.DefaultBorder.FormBackground
+        BackColor = GlobalSettings.DefaultBorder.BackColor
         ImageFactory.InitializeFormSize(Me, 957, 790, 618, 790, GetSplitContainer72.SplitterDistance, ImageFactory.ScaleFactor(404))
 
         ' Splitter sizes are set only on the first load, so later loads keep what the user set.

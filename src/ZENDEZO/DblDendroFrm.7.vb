@@ -113,7 +113,7 @@ Partial Public NotInheritable Class DblDendroFrm
         ReadPreviewFlag()
         ImageFactory.AddToolTipsToControl(Me, True)
         LoadControlStates()
-        BackColor = GlobalSettings.DefaultBorder.Background_Form
+        BackColor = GlobalSettings.DefaultBorder.BackColor
         ImageFactory.ResizeForm(Me, 1000, 790, 661, 790, GetContentSplitter().SplitterDistance, ImageFactory.SafeInteger(404))
         If Not _isInitialized Then
             ' First load only; this replaces the distance set above with 653 scaled.

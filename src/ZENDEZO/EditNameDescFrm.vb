@@ -59,7 +59,7 @@ Public NotInheritable Class EditNameDescFrm
         Me.Width = Me.PanelFormBack1.Padding.Left + TB_Name.Left + TB_Name.Width + 2 * Label_Name.Left + Me.PanelFormBack1.Padding.Right
         ' Manual placement lets the location set by the caller before showing take effect.
         Me.StartPosition = FormStartPosition.Manual
-        Me.BackColor = Reporting.GlobalSettings.DefaultBorder.FORM_BACKGROUND_COLOR1
+        Me.BackColor = Reporting.GlobalSettings.DefaultBorder.BackColor
 
     End Sub
 
@@ -77,7 +77,7 @@ Public NotInheritable Class EditNameDescFrm
         Me.Height = Reporting.ImageFactory.ScaleY(170)
         ' Only the name-only form makes Enter confirm the dialog.
         Me.AcceptButton = Btn_OK
-        Me.BackColor = Reporting.GlobalSettings.DefaultBorder.FORM_BACKGROUND_COLOR1
+        Me.BackColor = Reporting.GlobalSettings.DefaultBorder.BackColor
         Label_Description.Visible = False
         TB_Description.Visible = False
         ' With a single label, the box follows that label's right edge, which depends on the

@@ -65,7 +65,7 @@ Partial Public NotInheritable Class KMPlotFrm
         StyleMapper.AttachHoverHandlers(Me, StyleMapper.ControlPosition.Primary)
         ImageFactory.ApplyFormStyle(Me, True)
         InitializePlotOptions()
-        Me.BackColor = GlobalSettings.DefaultBorder.BackgroundColor
+        Me.BackColor = GlobalSettings.DefaultBorder.BackColor
         ImageFactory.RestoreFormLayout(Me, 957, 760, 618, 760, MainSplitContainer.SplitterDistance, CStr(ImageFactory.ScaleX(404)))
 
         ' Splitter sizes and high-DPI offsets are applied only on the first load; repeating

@@ -89,7 +89,7 @@ Partial Public NotInheritable Class PieChartFrm
 
         ImageFactory.SkinForm(Me, True)
         PopulateControls()
-        Me.BackColor = GlobalSettings.DefaultBorder.Back
+        Me.BackColor = GlobalSettings.DefaultBorder.BackColor
         ImageFactory.RestoreFormSize(Me, 957, 790, 618, 790, SplitContainerFirst.SplitterDistance, CStr(ImageFactory.ScaleDpi(404)))
 
         ' Splitter sizes and fixed states are set only on the first load, so a later load keeps

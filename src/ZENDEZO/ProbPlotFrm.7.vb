@@ -88,7 +88,7 @@ Partial Public NotInheritable Class ProbPlotFrm
     ImageFactory.EnableThemes(Me, True)
     InitializeControls()
 
-    BackColor = GlobalSettings.DefaultBorder.PanelBackColor
+    BackColor = GlobalSettings.DefaultBorder.BackColor
 
     ImageFactory.FormSetup(Me, 957, 790, 618, 790, SplitContainer01.SplitterDistance, ImageFactory.ScaleValue(404))
 

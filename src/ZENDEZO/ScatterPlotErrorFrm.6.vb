@@ -88,7 +88,7 @@ Namespace ZENDEZO
         StyleMapper.AttachHoverHandlers(Me, StyleMapper.ControlPosition.Primary)
         ImageFactory.ShowWhiteForms(Me, True)
         PopulateFormFromSettings()
-        BackColor = GlobalSettings.DefaultBorder.VeryLightGray
+        BackColor = GlobalSettings.DefaultBorder.BackColor
         ImageFactory.SizeForm(Me, 957, 790,
             618, 790, SplitContainer01.SplitterDistance, ImageFactory.ScaleX(404))
         ' Splitter layout and minimum sizes are set only on the first load. Later loads keep the

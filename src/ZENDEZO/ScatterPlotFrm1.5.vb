@@ -139,7 +139,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
         StyleMapper.AttachHoverHandlers(Me, StyleMapper.ControlPosition.Primary)
         ImageFactory.ApplyFormStyle(Me, True)
         InitializeControls()
-        Me.BackColor = GlobalSettings.DefaultBorder.BackgroundColor
+        Me.BackColor = GlobalSettings.DefaultBorder.BackColor
 
         ' The splitter distance goes in and out of RestoreFormLayout as text. It must come back as
         ' integer text for CInt to accept it.

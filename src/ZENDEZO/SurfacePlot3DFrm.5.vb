@@ -118,7 +118,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         StyleMapper.AttachHoverHandlers(Me, StyleMapper.ControlPosition.Primary)
         ImageFactory.SetForm(Me, True)
         InitializeSurfaceControls()
-        Me.BackColor = GlobalSettings.DefaultBorder.ContentBackColor
+        Me.BackColor = GlobalSettings.DefaultBorder.BackColor
         ImageFactory.SetSplitterDistance(Me, 1100, 790, 618, 790, SplitContainer01.SplitterDistance, ImageFactory.ScaleX(450))
         If Not _eventsEnabled Then
             _splitterDistanceValue = ImageFactory.ScaleX(605)

@@ -88,7 +88,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
         ImageFactory.ShowBorder(Me, True)
 
         LoadSettingsIntoControls()
-        Me.BackColor = GlobalSettings.DefaultBorder.Background
+        Me.BackColor = GlobalSettings.DefaultBorder.BackColor
 
         ' Restores the size and ContentSplit distance that HandleFormClose saves with
         ' SaveFormSize.
