@@ -152,5 +152,44 @@ Partial Module Reporting2
         End Property
     End Structure
 
+    Partial Structure GuideState
+        ''' <summary>
+        ''' The panel's names for the guided tour: its steps are the parsed Groups, the current
+        ''' step is CurrentIndex, and the colour saved before a control is lit is SavedBackColor.
+        ''' </summary>
+        Property Steps As SeriesGroup()
+            Get
+                Return Groups
+            End Get
+            Set(value As SeriesGroup())
+                Groups = value
+            End Set
+        End Property
+        Property CurrentStep As Integer
+            Get
+                Return CurrentIndex
+            End Get
+            Set(value As Integer)
+                CurrentIndex = value
+            End Set
+        End Property
+        Property StepNumber As Integer
+            Get
+                Return CurrentIndex
+            End Get
+            Set(value As Integer)
+                CurrentIndex = value
+            End Set
+        End Property
+        Property PreviousBackColor As System.Drawing.Color
+            Get
+                Return SavedBackColor
+            End Get
+            Set(value As System.Drawing.Color)
+                SavedBackColor = value
+            End Set
+        End Property
+    End Structure
+
 End Module
 End Namespace

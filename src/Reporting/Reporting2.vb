@@ -1351,25 +1351,25 @@ Module Reporting2
         Dim Id1 As Integer
         Dim Id2 As Integer
     End Structure
-    Structure GuideState
-        Dim Color1 As System.Drawing.Color
-        Dim Color2 As System.Drawing.Color
-        Dim Color3 As System.Drawing.Color
-        Dim Color4 As System.Drawing.Color
-        Dim Color5 As System.Drawing.Color
-        Dim Count1 As Integer
-        Dim Count2 As Integer
+    Partial Structure GuideState
+        Dim HighlightColor As System.Drawing.Color
+        Dim SavedBackColor As System.Drawing.Color
+        Dim SavedLabelColor As System.Drawing.Color
+        Dim FinishedColor As System.Drawing.Color
+        Dim UnselectedColor As System.Drawing.Color
+        Dim StatementCount As Integer
+        Dim SectionCount As Integer
         ''' <summary>
         ''' Groups and the Records array inside each SeriesGroup are shared by assignment, because
         ''' neither structure has a Clone.
         ''' </summary>
         Dim Groups() As SeriesGroup
-        Dim Value1 As Integer
-        Dim Value2 As Integer
-        Dim Value3 As Integer
-        Dim Value4 As Integer
-        Dim Value5 As Integer
-        Dim Value6 As Integer
+        Dim CurrentIndex As Integer
+        Dim LastIndex As Integer
+        Dim Halted As Integer
+        Dim IsValid As Integer
+        Dim IsFinished As Integer
+        Dim HighlightActive As Integer
     End Structure
     Structure IntSet5
         Dim Value1 As Integer

@@ -25,7 +25,7 @@ Partial Public NotInheritable Class PanelFrm
           ' The highlight must be undone while CurrentStep still points at the lit control,
           ' because CurrentStep is reset to 0 just below.
           If (_guideState.HighlightActive = 1) Then
-            GuideNavigator.SetControlHighlight(_guideState.Steps(_guideState.CurrentStep).ControlIndex, _guideState.PreviousBackColor, highlightColor, _guideState.PreviousForeColor, highlightColor, PanelObjects, Me)
+            GuideNavigator.SetControlHighlight(_guideState.Steps(_guideState.CurrentStep).ControlIndex, _guideState.PreviousBackColor, highlightColor, _guideState.SavedLabelColor, highlightColor, PanelObjects, Me)
           End If
 
           _guideState.StepNumber = 0
@@ -85,13 +85,13 @@ Partial Public NotInheritable Class PanelFrm
     End Select
 
     ' The procedure is parsed once and kept in _guideState for later calls.
-    If (_guideState.IsParsed = 0) Then
+    If (_guideState.IsValid = 0) Then
       GuideNavigator.ParseProcedure(Me, _guideState)
     End If
 
 
     ' With no steps there is nothing to run, and the buttons keep the state set above.
-    If (_guideState.StepCount = 0) Then
+    If (_guideState.StatementCount = 0) Then
       Exit Sub
     End If
 
@@ -110,7 +110,7 @@ Partial Public NotInheritable Class PanelFrm
       GetGreenButton().Focus()
 
       If (_guideState.HighlightActive = 1) Then
-        GuideNavigator.SetControlHighlight(_guideState.Steps(_guideState.CurrentStep).ControlIndex, _guideState.PreviousBackColor, highlightColor, _guideState.PreviousForeColor, highlightColor, PanelObjects, Me)
+        GuideNavigator.SetControlHighlight(_guideState.Steps(_guideState.CurrentStep).ControlIndex, _guideState.PreviousBackColor, highlightColor, _guideState.SavedLabelColor, highlightColor, PanelObjects, Me)
       End If
 
     Else

@@ -27,7 +27,7 @@ Partial Public NotInheritable Class PanelFrm
 		InitializeMenus()
 
 		_guideState.UnselectedColor = Color.White
-		_guideState.SelectedColor = Color.Yellow
+		_guideState.HighlightColor = Color.Yellow
 
 		Text = Trim(GlobalSettings.ProcedureEntries(ProcIdNum).LongName & StringTable.ReadString(50523) & GlobalSettings.CurrentProjectInfo.HelpTitle)
 		Text = Replace(Text, "©", "(c)")

@@ -29,14 +29,14 @@ Partial Public NotInheritable Class PanelFrm
                 ' state changes, so nothing has to be undone.
                 If Not ProcDataHelpers.ConfirmLabelReset(Me) Then Exit Sub
 
-                _guideState.StepIndex = 0
+                _guideState.LastIndex = 0
                 ' The highlight of the current guide step is cleared before CurrentStep is reset
                 ' to 0. Swapping these steps would clear step 0 instead of the step actually
                 ' highlighted.
-                If _guideState.HighlightMode = 1 Then
-                    GuideNavigator.SetControlHighlight(_guideState.Steps(_guideState.CurrentStep).ControlIndex, _guideState.HighlightColor, nothingColor, _guideState.TextColor, nothingColor, PanelObjects, Me)
+                If _guideState.HighlightActive = 1 Then
+                    GuideNavigator.SetControlHighlight(_guideState.Steps(_guideState.CurrentStep).ControlIndex, _guideState.HighlightColor, nothingColor, _guideState.SavedLabelColor, nothingColor, PanelObjects, Me)
                 End If
-                _guideState.LastStepIndex = 0
+                _guideState.LastIndex = 0
                 _guideState.HighlightColor = Nothing
                 _guideState.CurrentStep = 0
 
