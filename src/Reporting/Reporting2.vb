@@ -1277,12 +1277,12 @@ Module Reporting2
         Dim Size As Integer
     End Structure
     Structure SeriesGroup
-        Dim Records() As ValueRecord
+        Dim Conditions() As ValueRecord
         Dim Name As String
-        Dim Count As Integer
-        Dim Style As Integer
-        Dim Column As Integer
-        Dim Kind As Integer
+        Dim ConditionCount As Integer
+        Dim LastIndex As Integer
+        Dim ObjectIndex As Integer
+        Dim CommandType As Integer
     End Structure
     Structure OptionSet
         Dim Value As Double
@@ -1360,7 +1360,7 @@ Module Reporting2
         Dim StatementCount As Integer
         Dim SectionCount As Integer
         ''' <summary>
-        ''' Groups and the Records array inside each SeriesGroup are shared by assignment, because
+        ''' Groups and the Conditions array inside each SeriesGroup are shared by assignment, because
         ''' neither structure has a Clone.
         ''' </summary>
         Dim Groups() As SeriesGroup
@@ -1465,12 +1465,12 @@ Module Reporting2
         Dim Cells() As CellValue
     End Structure
     Structure ValueRecord
-        Dim Id As Integer
-        Dim Row As Integer
-        Dim Column As Integer
-        Dim Value As Double
-        Dim Label As String
-        Dim Flag As Integer
+        Dim SourceIndex As Integer
+        Dim OperatorCode As Integer
+        Dim AndOrFlag As Integer
+        Dim NumericValue As Double
+        Dim TextValue As String
+        Dim IsText As Integer
     End Structure
     Structure ExtendedTitles
         Dim Text1 As String

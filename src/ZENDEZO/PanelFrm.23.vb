@@ -25,7 +25,7 @@ Partial Public NotInheritable Class PanelFrm
           ' The highlight must be undone while CurrentStep still points at the lit control,
           ' because CurrentStep is reset to 0 just below.
           If (_guideState.HighlightActive = 1) Then
-            GuideNavigator.SetControlHighlight(_guideState.Steps(_guideState.CurrentStep).ControlIndex, _guideState.PreviousBackColor, highlightColor, _guideState.SavedLabelColor, highlightColor, PanelObjects, Me)
+            GuideNavigator.SetControlHighlight(_guideState.Steps(_guideState.CurrentStep).ObjectIndex, _guideState.PreviousBackColor, highlightColor, _guideState.SavedLabelColor, highlightColor, PanelObjects, Me)
           End If
 
           _guideState.StepNumber = 0
@@ -110,7 +110,7 @@ Partial Public NotInheritable Class PanelFrm
       GetGreenButton().Focus()
 
       If (_guideState.HighlightActive = 1) Then
-        GuideNavigator.SetControlHighlight(_guideState.Steps(_guideState.CurrentStep).ControlIndex, _guideState.PreviousBackColor, highlightColor, _guideState.SavedLabelColor, highlightColor, PanelObjects, Me)
+        GuideNavigator.SetControlHighlight(_guideState.Steps(_guideState.CurrentStep).ObjectIndex, _guideState.PreviousBackColor, highlightColor, _guideState.SavedLabelColor, highlightColor, PanelObjects, Me)
       End If
 
     Else

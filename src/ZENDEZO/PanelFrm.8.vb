@@ -34,7 +34,7 @@ Partial Public NotInheritable Class PanelFrm
                 ' to 0. Swapping these steps would clear step 0 instead of the step actually
                 ' highlighted.
                 If _guideState.HighlightActive = 1 Then
-                    GuideNavigator.SetControlHighlight(_guideState.Steps(_guideState.CurrentStep).ControlIndex, _guideState.HighlightColor, nothingColor, _guideState.SavedLabelColor, nothingColor, PanelObjects, Me)
+                    GuideNavigator.SetControlHighlight(_guideState.Steps(_guideState.CurrentStep).ObjectIndex, _guideState.HighlightColor, nothingColor, _guideState.SavedLabelColor, nothingColor, PanelObjects, Me)
                 End If
                 _guideState.LastIndex = 0
                 _guideState.HighlightColor = Nothing
