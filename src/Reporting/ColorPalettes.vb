@@ -25,7 +25,7 @@ Namespace Reporting
         Public Sub PaintCellLabel(ByRef cellIndex As Integer, ByRef spec As Reporting2.PlotSpec, ByRef panel As ZENDEZO.PanelFrm)
             Dim entry As Reporting2.ColorType
             NumberParser2.InitColorEntry(entry)
-            entry = spec.Types(cellIndex)
+            entry = spec.Colors(cellIndex)
 
             Dim labelText As String
 

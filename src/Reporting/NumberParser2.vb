@@ -105,12 +105,12 @@ Partial Module NumberParser2
 
         ReDim spec.UserColors(0 To 10) 'Resize UserColor to 11
         InitColorEntry(spec.UserColors(0))
-        ReDim spec.ChannelColors(0 To 10) 'Color
-        ReDim spec.ChannelColors(0).A(0 To 2)
+        ReDim spec.Palette(0 To 10) 'Color
+        ReDim spec.Palette(0).A(0 To 2)
         Dim Ind2 As Integer
         For Ind2 = 1 To 10
             spec.UserColors(Ind2) = spec.UserColors(0) 'set the arrays equal based on 1st
-            spec.ChannelColors(Ind2) = spec.ChannelColors(0)
+            spec.Palette(Ind2) = spec.Palette(0)
         Next
     End Sub
 

@@ -191,5 +191,28 @@ Partial Module Reporting2
         End Property
     End Structure
 
+    Partial Structure PlotSpec
+        ''' <summary>
+        ''' The colour panel's names: its user colours are Colors, and the entry being edited is
+        ''' CurrentColor.
+        ''' </summary>
+        Property UserColors As ColorType()
+            Get
+                Return Colors
+            End Get
+            Set(value As ColorType())
+                Colors = value
+            End Set
+        End Property
+        Property CurrentIndex As Integer
+            Get
+                Return CurrentColor
+            End Get
+            Set(value As Integer)
+                CurrentColor = value
+            End Set
+        End Property
+    End Structure
+
 End Module
 End Namespace

@@ -1511,7 +1511,7 @@ Module Reporting2
         Dim Value4 As Integer
         Dim Label As String
     End Structure
-    Structure PlotSpec
+    Partial Structure PlotSpec
         Dim PlotType As Integer
         Dim SubType As Integer
         Dim Orientation As Integer
@@ -1521,19 +1521,19 @@ Module Reporting2
         ''' Assigning a PlotSpec therefore shares both arrays and the arrays inside Weights.
         ''' </summary>
         Dim Colors() As ColorType
-        Dim Option1 As Integer
-        Dim Option2 As Integer
-        Dim Option3 As Integer
-        Dim Option4 As Integer
-        Dim Option5 As Integer
-        Dim Option6 As Integer
-        Dim Option7 As Integer
+        Dim CurrentColor As Integer
+        Dim TextLock As Integer
+        Dim Updating As Integer
+        Dim PanelMode As Integer
+        Dim KeepGroups As Integer
+        Dim SelectedItem As Integer
+        Dim SelectedColor As Integer
         Dim Shape As Short
         Dim Caption As String
-        Dim Option8 As Integer
-        Dim Option9 As Integer
+        Dim PaletteType As Integer
+        Dim numBins As Integer
         Dim Palette() As Color3Type
-        Dim Option10 As Integer
+        Dim numTypes As Integer
         Dim Option11 As Integer
         Dim Option12 As Integer
         Dim Option13 As Integer
