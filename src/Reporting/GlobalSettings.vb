@@ -145,7 +145,7 @@ Namespace Reporting
 
         Public Const DefaultMaxSize As Short = 330
 
-        Public DefaultSymbolStyle As Reporting2.LayoutSpec
+        Public DefaultSymbolStyle As Reporting2.SymbolColorTable
 
         Public Const TwelvePercent As Double = 0.12
 

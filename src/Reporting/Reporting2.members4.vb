@@ -214,5 +214,39 @@ Partial Module Reporting2
         End Property
     End Structure
 
+    ''' <summary>
+    ''' The symbol colour table (GlobalSettings.DefaultSymbolStyle) that ColorPalettes builds: slots
+    ''' 0 to MaxColor, each with its category, group and shade, and the lists of slots that fall in
+    ''' each category, group and shade.
+    ''' </summary>
+    Structure SymbolColorTable
+        Dim MaxColor As Integer
+        Dim LastColor As Integer
+        Dim ColorInfo() As SymbolColorSlot
+        Dim GroupCount As Integer
+        Dim ShadeCount As Integer
+        Dim GroupShades(,) As Integer
+        Dim GroupSizes() As Integer
+        Dim StandardCount As Integer
+        Dim StandardColors() As Integer
+        Dim UserCount As Integer
+        Dim UserColors() As Integer
+        Dim PastelCount As Integer
+        Dim PastelColors() As Integer
+        Dim LightCount As Integer
+        Dim LightColors() As Integer
+        Dim PrimaryCount As Integer
+        Dim PrimaryIndexes() As Integer
+        Dim SecondaryCount As Integer
+        Dim SecondaryIndexes() As Integer
+    End Structure
+
+    ''' <summary>One slot of the symbol colour table.</summary>
+    Structure SymbolColorSlot
+        Dim Category As Integer
+        Dim Group As Integer
+        Dim Shade As Integer
+    End Structure
+
 End Module
 End Namespace
