@@ -248,5 +248,17 @@ Partial Module Reporting2
         Dim Shade As Integer
     End Structure
 
+    Partial Structure ColorType
+        ''' <summary>The colour panel's short name for Components.</summary>
+        Property C As Color3Type()
+            Get
+                Return Components
+            End Get
+            Set(value As Color3Type())
+                Components = value
+            End Set
+        End Property
+    End Structure
+
 End Module
 End Namespace

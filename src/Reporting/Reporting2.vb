@@ -418,7 +418,7 @@ Module Reporting2
     Structure Color3Type
         Implements System.ICloneable
 
-        Dim Channels() As Integer
+        Dim A() As Integer
 
         ''' <summary>
         ''' A Nothing array stays Nothing. Otherwise the Integer array is copied, so changing a
@@ -426,19 +426,19 @@ Module Reporting2
         ''' </summary>
         Friend Function Clone() As Object Implements ICloneable.Clone
             Dim S As Color3Type
-            If Me.Channels IsNot Nothing Then
-                S.Channels = CType(Me.Channels.Clone, Integer())
+            If Me.A IsNot Nothing Then
+                S.A = CType(Me.A.Clone, Integer())
             End If
             Return S
         End Function
     End Structure
     <Serializable()> _
-    Structure ColorType
+    Partial Structure ColorType
         Implements System.ICloneable
         'ColorType contains information on the colors for a particular graph.
         Dim IC As Integer
         Dim Components() As Color3Type
-        Dim Index2 As Integer
+        Dim X As Integer
 
         ''' <summary>
         ''' Each Color3Type is cloned one by one. Copying the Components array alone would duplicate
@@ -454,7 +454,7 @@ Module Reporting2
                     y.Components(i) = CType(Me.Components(i).Clone, Color3Type)
                 Next
             End If
-            y.Index2 = Me.Index2
+            y.X = Me.X
             Return y
         End Function
     End Structure
