@@ -260,5 +260,30 @@ Partial Module Reporting2
         End Property
     End Structure
 
+    Partial Structure CaptionHolder
+        ''' <summary>
+        ''' The panel's names for what ReadLabelCaption fills: the caption Text (Title, DecString)
+        ''' and the bold flag, -1 for bold (NbrDecs).
+        ''' </summary>
+        Property Title As String
+            Get
+                Return Text
+            End Get
+            Set(value As String)
+                Text = value
+            End Set
+        End Property
+        ReadOnly Property DecString As String
+            Get
+                Return Text
+            End Get
+        End Property
+        ReadOnly Property NbrDecs As Integer
+            Get
+                Return Bold
+            End Get
+        End Property
+    End Structure
+
 End Module
 End Namespace

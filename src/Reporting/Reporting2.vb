@@ -1236,10 +1236,10 @@ Module Reporting2
         Dim Count As Integer
         Dim Items() As Integer
     End Structure
-    Structure CaptionHolder
-        Dim Style As Integer
-        Dim Color As Integer
-        Dim Caption As String
+    Partial Structure CaptionHolder
+        Dim Bold As Integer
+        Dim ColorIndex As Integer
+        Dim Text As String
     End Structure
     ''' <summary>
     ''' A field of this type that is never set holds 0, which is None.

@@ -243,9 +243,9 @@ Partial Public Class PanelFrm
             .Height = 17
             RangeSolver.ReadLabelCaption(PanelObjects(Row), LabelInfo)
             If PanelObjects(Row).LblColor <> 0 Then .ForeColor = PanelLoader.GetStatusColor(PanelObjects(Row).LblColor)
-            .Text = LabelInfo.CaptionText
+            .Text = LabelInfo.Text
             ' Bold is stored as -1, the VB True value. Any other value leaves the font regular.
-            If LabelInfo.IsBold = -1 Then FontStyleSelected = FontStyle.Bold
+            If LabelInfo.Bold = -1 Then FontStyleSelected = FontStyle.Bold
             .Font = New System.Drawing.Font(.Font, FontStyleSelected)
             .AutoSize = True
             '8-20-08 moved the .visible = true down here.  This solves the problem of items like Checkbox 2 listed under the Title on the Editing form might be visible false, and then we go to add it, we have to add it in its invisible state and then set it to the right visibility status after it's on the table.
