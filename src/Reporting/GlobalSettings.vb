@@ -145,7 +145,7 @@ Namespace Reporting
 
         Public Const DefaultMaxSize As Short = 330
 
-        Public DefaultSymbolStyle As Reporting2.LayoutSpec
+        Public DefaultSymbolStyle As Reporting2.SymbolColorTable
 
         Public Const TwelvePercent As Double = 0.12
 
@@ -511,7 +511,7 @@ Namespace Reporting
 
         Public RegistrationEmail As String
 
-        Public CurrentUserInfo As Reporting2.ResultPoint
+        Public CurrentUserInfo As Reporting2.UserInfo
 
         Public PageWidth As Integer
 

@@ -418,7 +418,7 @@ Module Reporting2
     Structure Color3Type
         Implements System.ICloneable
 
-        Dim Channels() As Integer
+        Dim A() As Integer
 
         ''' <summary>
         ''' A Nothing array stays Nothing. Otherwise the Integer array is copied, so changing a
@@ -426,19 +426,19 @@ Module Reporting2
         ''' </summary>
         Friend Function Clone() As Object Implements ICloneable.Clone
             Dim S As Color3Type
-            If Me.Channels IsNot Nothing Then
-                S.Channels = CType(Me.Channels.Clone, Integer())
+            If Me.A IsNot Nothing Then
+                S.A = CType(Me.A.Clone, Integer())
             End If
             Return S
         End Function
     End Structure
     <Serializable()> _
-    Structure ColorType
+    Partial Structure ColorType
         Implements System.ICloneable
         'ColorType contains information on the colors for a particular graph.
         Dim IC As Integer
         Dim Components() As Color3Type
-        Dim Index2 As Integer
+        Dim X As Integer
 
         ''' <summary>
         ''' Each Color3Type is cloned one by one. Copying the Components array alone would duplicate
@@ -454,7 +454,7 @@ Module Reporting2
                     y.Components(i) = CType(Me.Components(i).Clone, Color3Type)
                 Next
             End If
-            y.Index2 = Me.Index2
+            y.X = Me.X
             Return y
         End Function
     End Structure
@@ -1236,10 +1236,10 @@ Module Reporting2
         Dim Count As Integer
         Dim Items() As Integer
     End Structure
-    Structure CaptionHolder
-        Dim Style As Integer
-        Dim Color As Integer
-        Dim Caption As String
+    Partial Structure CaptionHolder
+        Dim Bold As Integer
+        Dim ColorIndex As Integer
+        Dim Text As String
     End Structure
     ''' <summary>
     ''' A field of this type that is never set holds 0, which is None.
@@ -1277,12 +1277,12 @@ Module Reporting2
         Dim Size As Integer
     End Structure
     Structure SeriesGroup
-        Dim Records() As ValueRecord
+        Dim Conditions() As ValueRecord
         Dim Name As String
-        Dim Count As Integer
-        Dim Style As Integer
-        Dim Column As Integer
-        Dim Kind As Integer
+        Dim ConditionCount As Integer
+        Dim LastIndex As Integer
+        Dim ObjectIndex As Integer
+        Dim CommandType As Integer
     End Structure
     Structure OptionSet
         Dim Value As Double
@@ -1334,7 +1334,7 @@ Module Reporting2
         Dim ChartSettings As PassChartType
         Dim PlotSettings As PassPlotType
     End Structure
-    Structure AxisInfo
+    Partial Structure AxisInfo
         Dim Text1 As String
         Dim Text2 As String
         Dim Text3 As String
@@ -1351,25 +1351,25 @@ Module Reporting2
         Dim Id1 As Integer
         Dim Id2 As Integer
     End Structure
-    Structure GuideState
-        Dim Color1 As System.Drawing.Color
-        Dim Color2 As System.Drawing.Color
-        Dim Color3 As System.Drawing.Color
-        Dim Color4 As System.Drawing.Color
-        Dim Color5 As System.Drawing.Color
-        Dim Count1 As Integer
-        Dim Count2 As Integer
+    Partial Structure GuideState
+        Dim HighlightColor As System.Drawing.Color
+        Dim SavedBackColor As System.Drawing.Color
+        Dim SavedLabelColor As System.Drawing.Color
+        Dim FinishedColor As System.Drawing.Color
+        Dim UnselectedColor As System.Drawing.Color
+        Dim StatementCount As Integer
+        Dim SectionCount As Integer
         ''' <summary>
-        ''' Groups and the Records array inside each SeriesGroup are shared by assignment, because
+        ''' Groups and the Conditions array inside each SeriesGroup are shared by assignment, because
         ''' neither structure has a Clone.
         ''' </summary>
         Dim Groups() As SeriesGroup
-        Dim Value1 As Integer
-        Dim Value2 As Integer
-        Dim Value3 As Integer
-        Dim Value4 As Integer
-        Dim Value5 As Integer
-        Dim Value6 As Integer
+        Dim CurrentIndex As Integer
+        Dim LastIndex As Integer
+        Dim Halted As Integer
+        Dim IsValid As Integer
+        Dim IsFinished As Integer
+        Dim HighlightActive As Integer
     End Structure
     Structure IntSet5
         Dim Value1 As Integer
@@ -1465,12 +1465,12 @@ Module Reporting2
         Dim Cells() As CellValue
     End Structure
     Structure ValueRecord
-        Dim Id As Integer
-        Dim Row As Integer
-        Dim Column As Integer
-        Dim Value As Double
-        Dim Label As String
-        Dim Flag As Integer
+        Dim SourceIndex As Integer
+        Dim OperatorCode As Integer
+        Dim AndOrFlag As Integer
+        Dim NumericValue As Double
+        Dim TextValue As String
+        Dim IsText As Integer
     End Structure
     Structure ExtendedTitles
         Dim Text1 As String
@@ -1511,7 +1511,7 @@ Module Reporting2
         Dim Value4 As Integer
         Dim Label As String
     End Structure
-    Structure PlotSpec
+    Partial Structure PlotSpec
         Dim PlotType As Integer
         Dim SubType As Integer
         Dim Orientation As Integer
@@ -1521,19 +1521,19 @@ Module Reporting2
         ''' Assigning a PlotSpec therefore shares both arrays and the arrays inside Weights.
         ''' </summary>
         Dim Colors() As ColorType
-        Dim Option1 As Integer
-        Dim Option2 As Integer
-        Dim Option3 As Integer
-        Dim Option4 As Integer
-        Dim Option5 As Integer
-        Dim Option6 As Integer
-        Dim Option7 As Integer
+        Dim CurrentColor As Integer
+        Dim TextLock As Integer
+        Dim Updating As Integer
+        Dim PanelMode As Integer
+        Dim KeepGroups As Integer
+        Dim SelectedItem As Integer
+        Dim SelectedColor As Integer
         Dim Shape As Short
         Dim Caption As String
-        Dim Option8 As Integer
-        Dim Option9 As Integer
+        Dim PaletteType As Integer
+        Dim numBins As Integer
         Dim Palette() As Color3Type
-        Dim Option10 As Integer
+        Dim numTypes As Integer
         Dim Option11 As Integer
         Dim Option12 As Integer
         Dim Option13 As Integer

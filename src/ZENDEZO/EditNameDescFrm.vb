@@ -47,7 +47,7 @@ Public NotInheritable Class EditNameDescFrm
         ' The labels size themselves to their captions, so this must run after the captions are
         ' set. The box starts past the wider label, e.g. 8 + Max(46, 76) + 5 = 89.
         TB_Name.Left = Label_Name.Left + Reporting.SpecialFunctions.Max(Label_Name.Width, Label_Description.Width) + TB_Name.Margin.Right
-        If Reporting.GlobalSettings.CurrentUserInfo.CaptionsFlag Then
+        If Reporting.GlobalSettings.CurrentUserInfo.IsScaled Then
             TB_Name.Left += Reporting.ImageFactory.ScaleX(15)
         End If
         TB_Description.Left = TB_Name.Left
@@ -59,7 +59,7 @@ Public NotInheritable Class EditNameDescFrm
         Me.Width = Me.PanelFormBack1.Padding.Left + TB_Name.Left + TB_Name.Width + 2 * Label_Name.Left + Me.PanelFormBack1.Padding.Right
         ' Manual placement lets the location set by the caller before showing take effect.
         Me.StartPosition = FormStartPosition.Manual
-        Me.BackColor = Reporting.GlobalSettings.DefaultBorder.FORM_BACKGROUND_COLOR1
+        Me.BackColor = Reporting.GlobalSettings.DefaultBorder.BackColor
 
     End Sub
 
@@ -77,13 +77,13 @@ Public NotInheritable Class EditNameDescFrm
         Me.Height = Reporting.ImageFactory.ScaleY(170)
         ' Only the name-only form makes Enter confirm the dialog.
         Me.AcceptButton = Btn_OK
-        Me.BackColor = Reporting.GlobalSettings.DefaultBorder.FORM_BACKGROUND_COLOR1
+        Me.BackColor = Reporting.GlobalSettings.DefaultBorder.BackColor
         Label_Description.Visible = False
         TB_Description.Visible = False
         ' With a single label, the box follows that label's right edge, which depends on the
         ' caption set above.
         TB_Name.Left = Label_Name.Right + TB_Name.Margin.Left
-        If Reporting.GlobalSettings.CurrentUserInfo.CaptionsFlag Then
+        If Reporting.GlobalSettings.CurrentUserInfo.IsScaled Then
             TB_Name.Left += Reporting.ImageFactory.ScaleX(15)
         End If
         Me.Width = Me.PanelFormBack1.Padding.Left + TB_Name.Left + TB_Name.Width + 2 * Label_Name.Left + Me.PanelFormBack1.Padding.Right

@@ -139,7 +139,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
         StyleMapper.AttachHoverHandlers(Me, StyleMapper.ControlPosition.Primary)
         ImageFactory.ApplyFormStyle(Me, True)
         InitializeControls()
-        Me.BackColor = GlobalSettings.DefaultBorder.BackgroundColor
+        Me.BackColor = GlobalSettings.DefaultBorder.BackColor
 
         ' The splitter distance goes in and out of RestoreFormLayout as text. It must come back as
         ' integer text for CInt to accept it.
@@ -163,7 +163,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
             GetSplitContainer1().Panel1MinSize = GlobalSettings.DefaultUpdateCheckDays
             GetSplitContainer1().Panel2MinSize = 0
 
-            If GlobalSettings.CurrentUserInfo.AdjustShapes Then
+            If GlobalSettings.CurrentUserInfo.IsScaled Then
                 PlotAreaShape.Location = New Point(ImageFactory.ScaleX(PlotAreaShape.Left), ImageFactory.ScaleY(PlotAreaShape.Top) + 1)
                 PlotAreaShape.Size = New Size(ImageFactory.ScaleX(PlotAreaShape.Width), ImageFactory.ScaleY(PlotAreaShape.Height))
                 ImageFactory.AdjustCaptionOffset(Me, ComboBox09().Height + 2)
