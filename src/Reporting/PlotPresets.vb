@@ -14,14 +14,14 @@ Module PlotPresets
         '***************************************************************************
         '  Get the data
         '***************************************************************************
-        plotInput.SPL.NumGroups = limits.NumGroups
+        plotInput.SpInParms.NumGroups = limits.NumGroups
         ' For example, 6 groups of 5 points give NumRows 30.
-        plotInput.SPL.NumRows = limits.NumGroups * limits.NumPointsPerGroup
-        plotInput.SPL.Labels.LoadLabels()
+        plotInput.SpInParms.NumRows = limits.NumGroups * limits.NumPointsPerGroup
+        plotInput.SpInParms.Labels.LoadLabels()
         ' XYData gets NumRows + 1 slots. Rows are written to indexes 1 to NumRows, and index 0 is
         ' left at its default. When NumRows is 0, only index 0 exists and the loops below do
         ' nothing.
-        plotInput.XYData = New PlotArrayType(plotInput.SPL.NumRows) {}
+        plotInput.XYData = New PlotArrayType(plotInput.SpInParms.NumRows) {}
 
 
 
@@ -35,10 +35,10 @@ Module PlotPresets
         i2 = limits.YIntsOnly
 
         ' GroupName is also used from index 1 to NumGroups, and index 0 is not written.
-        plotInput.SPL.GroupName = New String(limits.NumGroups) {}
+        plotInput.SpInParms.GroupName = New String(limits.NumGroups) {}
         Row = 0
         For i = 1 To limits.NumGroups
-            plotInput.SPL.GroupName(i) = StringTable.ReadString(62041) & i.ToString
+            plotInput.SpInParms.GroupName(i) = StringTable.ReadString(62041) & i.ToString
             For j = 1 To limits.NumPointsPerGroup
                 ' Row keeps counting across groups. With 5 points per group, group 2 starts at row
                 ' 6 and group 6 ends at row 30.
@@ -58,8 +58,8 @@ Module PlotPresets
         Next i
 
         ' The preview uses Alpha 0.05 and NoInt 0.
-        plotInput.SPL.Alpha = 0.05
-        plotInput.SPL.NoInt = 0
+        plotInput.SpInParms.Alpha = 0.05
+        plotInput.SpInParms.NoInt = 0
     End Sub
 
     <Serializable()>
@@ -67,7 +67,7 @@ Module PlotPresets
 
         Public Version As Integer
         Public InString As String
-        Public SPL As SpInParmsType
+        Public SpInParms As SpInParmsType
         Public XYData() As PlotArrayType
 
         ''' <summary>
@@ -83,7 +83,7 @@ Module PlotPresets
 
             Z.Version = Version
             Z.InString = InString
-            Z.SPL = CType(SPL.Clone, SpInParmsType)
+            Z.SpInParms = CType(SpInParms.Clone, SpInParmsType)
             If Not (XYData Is Nothing) Then
                 UB = XYData.GetUpperBound(0)
                 ReDim Z.XYData(UB)
