@@ -172,19 +172,19 @@ Namespace Reporting
             ' entry at index 10.
             For I = 1 To 10
                 ' IC is set before AdjustColorIndex runs, so that call sees the new value.
-                Plot.TextData(I).IC = GlobalSettings.DefaultTextLength
+                Plot.Colors(I).IC = GlobalSettings.DefaultTextLength
                 ' J is reset on every pass rather than once, so each entry starts from -1 even if
                 ' AdjustColorIndex writes back to it.
                 J = -1
                 ' The parentheses pass DefaultTextLength by value, so AdjustColorIndex cannot
                 ' change the global setting through this argument.
-                AdjustColorIndex(J, (GlobalSettings.DefaultTextLength), Plot.TextData(I))
+                AdjustColorIndex(J, (GlobalSettings.DefaultTextLength), Plot.Colors(I))
                 ' X is read as an OLE color and converted with FromOle. The property is set
                 ' late-bound by name, so a control or member that does not exist fails only at run
                 ' time.
-                CallByName(CObj(FormHndl.Controls(StringTable.ReadString(565920)))(I), StringTable.ReadString(565852), CallType.Let, System.Drawing.ColorTranslator.FromOle(Plot.TextData(I).X))
+                CallByName(CObj(FormHndl.Controls(StringTable.ReadString(565920)))(I), StringTable.ReadString(565852), CallType.Let, System.Drawing.ColorTranslator.FromOle(Plot.Colors(I).X))
                 ' CSpec is passed unconverted to the second control array.
-                CallByName(CObj(FormHndl.Controls(StringTable.ReadString(565929)))(I), StringTable.ReadString(294819), CallType.Let, Plot.CSpec(I))
+                CallByName(CObj(FormHndl.Controls(StringTable.ReadString(565929)))(I), StringTable.ReadString(294819), CallType.Let, Plot.Levels(I))
             Next
             Rows = 0
         End Sub

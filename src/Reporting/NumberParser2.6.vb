@@ -307,7 +307,7 @@ Partial Module NumberParser2
             Next
             ' Colour mode is not stored with the set and comes from the template instead.
             target.ColorMode = template.ColorMode
-            target.ColorCount = SpecialFunctions.ParseDouble(elements(21))
+            target.NumColors = SpecialFunctions.ParseDouble(elements(21))
         End If
     End Sub
     Public Sub InitializeColorTables()

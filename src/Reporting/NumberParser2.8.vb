@@ -232,12 +232,12 @@ Partial Module NumberParser2
         ' Values and Points are read at indexes 1 to 10, so both must hold at least that many
         ' entries.
         For index = 1 To 10
-            settings += colors.Values(index) & StringTable.ReadString(78222)
+            settings += colors.Levels(index) & StringTable.ReadString(78222)
         Next index
         For index = 1 To 10
-            settings += colors.Points(index).X & StringTable.ReadString(78222)
+            settings += colors.Colors(index).X & StringTable.ReadString(78222)
         Next index
-        settings += CStr(colors.Setting)
+        settings += CStr(colors.NumColors)
         ImageFactory.WriteValue(ImageFactory.GridArea.Default2, StringTable.ReadString(130661), key, settings, True)
 
         settings = ""

@@ -1300,12 +1300,12 @@ Module Reporting2
     ''' ColorGroup has no Clone, so assigning it shares HueValues and ColorEntries with the source.
     ''' For a separate copy, each ColorType entry has to go through its own Clone.
     ''' </summary>
-    Structure ColorGroup
-        Dim HueValues() As Integer
+    Partial Structure ColorGroup
+        Dim Used() As Integer
         Dim Name2 As Integer
-        Dim Style As Integer
+        Dim ColorMode As Integer
         Dim Version2 As Integer
-        Dim ColorEntries() As ColorType
+        Dim Colors() As ColorType
     End Structure
     Structure ExtendedReport
         Dim Text1 As String
