@@ -174,15 +174,15 @@ Partial Module HypothesisReport
 
 		'********************************************************************************
 		'Marginal totals used by the iterative limits
-		State.N1 = Data.Table_TP + Data.Table_FN
-		State.M1 = Data.Table_FP + Data.Table_TP
-		State.N2 = Data.Table_FP + Data.Table_TN
-		State.M2 = Data.Table_TN + Data.Table_FN
+		State.MarginAC = Data.Table_TP + Data.Table_FN
+		State.MarginAB = Data.Table_FP + Data.Table_TP
+		State.MarginBD = Data.Table_FP + Data.Table_TN
+		State.MarginCD = Data.Table_TN + Data.Table_FN
 		State.Total = Data.Table_FN + Data.Table_FP + Data.Table_TP + Data.Table_TN
 
 		If (Data.Table_FP > 0.0) Then
 			' This equals (TP/N1) / (FP/N2), the ratio of the two row proportions.
-			Data.Table_RelativeRisk = Data.Table_TP * State.N2 / (Data.Table_FP * State.N1)
+			Data.Table_RelativeRisk = Data.Table_TP * State.MarginBD / (Data.Table_FP * State.MarginAC)
 		End If
 
 		MaxIterations = 100
@@ -190,42 +190,42 @@ Partial Module HypothesisReport
 
 		'********************************************************************************
 		'Iterate for the lower limit of the odds ratio
-		State.OddsRatio = Data.Table_ORLower95
+		State.Theta = Data.Table_ORLower95
 		For Iteration = 1 To MaxIterations
 			IntervalCalculator.UpdateQuadraticRoots(State)
 			' If any fitted cell is not positive, no step is taken and OddsRatio keeps its current
 			' value for this pass.
-			If (State.FittedA > 0.0 And State.FittedC > 0.0 And State.FittedB > 0.0 And State.FittedD > 0.0) Then
-				State.SumReciprocals = 1 / State.FittedA + 1 / State.FittedB + 1 / State.FittedC + 1 / State.FittedD
+			If (State.ExpectedA > 0.0 And State.ExpectedC > 0.0 And State.ExpectedB > 0.0 And State.ExpectedD > 0.0) Then
+				State.VarInv = 1 / State.ExpectedA + 1 / State.ExpectedB + 1 / State.ExpectedC + 1 / State.ExpectedD
 				' The score is the continuity-corrected chi-square for the fitted table minus z
 				' squared, and its root is the limit. The lower search subtracts 0.5 and the upper
 				' search adds 0.5.
-				State.Score = State.SumReciprocals * (Data.Table_TP - State.FittedA - 0.5) ^ 2 - ZSquared
-				If (Abs(State.Score) < Tolerance) Then
+				State.QuadraticConst = State.VarInv * (Data.Table_TP - State.ExpectedA - 0.5) ^ 2 - ZSquared
+				If (Abs(State.QuadraticConst) < Tolerance) Then
 					Exit For
 				End If
 				' This divides by (OddsRatio - 1) squared, so the step needs OddsRatio different
 				' from exactly 1.
-				State.RootDerivative = 1 / (2 * (State.OddsRatio - 1) ^ 2)
-				State.RootDerivative = State.RootDerivative * (State.SquareRootTerm - State.Total - (State.OddsRatio - 1) / State.SquareRootTerm * (State.LinearCoefficient * (State.N1 + State.M1) - 2 * State.N1 * State.M1 * (State.OddsRatio + State.OddsRatio - 1)))
-				State.VarianceDerivative = (1 / State.FittedB) ^ 2 + (1 / State.FittedC) ^ 2 - (1 / State.FittedA) ^ 2 - (1 / State.FittedD) ^ 2
-				State.ScoreDerivative = State.RootDerivative * ((Data.Table_TP - State.FittedA - 0.5) ^ 2 * State.VarianceDerivative - 2 * State.SumReciprocals * (Data.Table_TP - State.FittedA - 0.5))
-				State.OddsRatio = State.OddsRatio - State.Score / State.ScoreDerivative
+				State.QuadraticCoeffX = 1 / (2 * (State.Theta - 1) ^ 2)
+				State.QuadraticCoeffX = State.QuadraticCoeffX * (State.Gamma - State.Total - (State.Theta - 1) / State.Gamma * (State.P1 * (State.MarginAC + State.MarginAB) - 2 * State.MarginAC * State.MarginAB * (State.Theta + State.Theta - 1)))
+				State.InverseSquareSum = (1 / State.ExpectedB) ^ 2 + (1 / State.ExpectedC) ^ 2 - (1 / State.ExpectedA) ^ 2 - (1 / State.ExpectedD) ^ 2
+				State.QuadraticCoeff = State.QuadraticCoeffX * ((Data.Table_TP - State.ExpectedA - 0.5) ^ 2 * State.InverseSquareSum - 2 * State.VarInv * (Data.Table_TP - State.ExpectedA - 0.5))
+				State.Theta = State.Theta - State.QuadraticConst / State.QuadraticCoeff
 				' A Newton step can overshoot to zero or below. The search then restarts at one
 				' tenth of the starting limit.
-				If (State.OddsRatio <= 0.0) Then
-					State.OddsRatio = Data.Table_ORLower95 * 0.1
+				If (State.Theta <= 0.0) Then
+					State.Theta = Data.Table_ORLower95 * 0.1
 				End If
 			End If
 		Next Iteration
 		' The last iterate is kept even when all 100 passes end without meeting Tolerance.
-		Data.Table_ORLower95 = State.OddsRatio
-		If (State.OddsRatio <> 1.0) Then
+		Data.Table_ORLower95 = State.Theta
+		If (State.Theta <> 1.0) Then
 			' Refit the cells at the final OddsRatio, because the last Newton step changed it
 			' after the previous fit.
 			IntervalCalculator.UpdateQuadraticRoots(State)
-			If (State.FittedC > 0.0 And State.N1 > 0.0) Then
-				Data.Table_RelativeRiskLower95 = State.FittedA * State.N2 / (State.FittedC * State.N1)
+			If (State.ExpectedC > 0.0 And State.MarginAC > 0.0) Then
+				Data.Table_RelativeRiskLower95 = State.ExpectedA * State.MarginBD / (State.ExpectedC * State.MarginAC)
 			End If
 		Else
 			' An odds ratio limit of exactly 1 gives a relative-risk limit of 1.
@@ -234,31 +234,31 @@ Partial Module HypothesisReport
 
 		'********************************************************************************
 		'Iterate for the upper limit of the odds ratio
-		State.OddsRatio = Data.Table_ORUpper95
+		State.Theta = Data.Table_ORUpper95
 		For Iteration = 1 To MaxIterations
 			IntervalCalculator.UpdateQuadraticRoots(State)
-			If (State.FittedA > 0.0 And State.FittedC > 0.0 And State.FittedB > 0.0 And State.FittedD > 0.0) Then
-				State.SumReciprocals = 1 / State.FittedA + 1 / State.FittedB + 1 / State.FittedC + 1 / State.FittedD
-				State.Score = State.SumReciprocals * (Data.Table_TP - State.FittedA + 0.5) ^ 2 - ZSquared
-				If (Abs(State.Score) < Tolerance) Then
+			If (State.ExpectedA > 0.0 And State.ExpectedC > 0.0 And State.ExpectedB > 0.0 And State.ExpectedD > 0.0) Then
+				State.VarInv = 1 / State.ExpectedA + 1 / State.ExpectedB + 1 / State.ExpectedC + 1 / State.ExpectedD
+				State.QuadraticConst = State.VarInv * (Data.Table_TP - State.ExpectedA + 0.5) ^ 2 - ZSquared
+				If (Abs(State.QuadraticConst) < Tolerance) Then
 					Exit For
 				End If
-				State.RootDerivative = 1 / (2 * (State.OddsRatio - 1) ^ 2)
-				State.RootDerivative = State.RootDerivative * (State.SquareRootTerm - State.Total - (State.OddsRatio - 1) / State.SquareRootTerm * (State.LinearCoefficient * (State.N1 + State.M1) - 2 * State.N1 * State.M1 * (State.OddsRatio + State.OddsRatio - 1)))
-				State.VarianceDerivative = (1 / State.FittedB) ^ 2 + (1 / State.FittedC) ^ 2 - (1 / State.FittedA) ^ 2 - (1 / State.FittedD) ^ 2
-				State.ScoreDerivative = State.RootDerivative * ((Data.Table_TP - State.FittedA + 0.5) ^ 2 * State.VarianceDerivative - 2 * State.SumReciprocals * (Data.Table_TP - State.FittedA + 0.5))
-				State.OddsRatio = State.OddsRatio - State.Score / State.ScoreDerivative
+				State.QuadraticCoeffX = 1 / (2 * (State.Theta - 1) ^ 2)
+				State.QuadraticCoeffX = State.QuadraticCoeffX * (State.Gamma - State.Total - (State.Theta - 1) / State.Gamma * (State.P1 * (State.MarginAC + State.MarginAB) - 2 * State.MarginAC * State.MarginAB * (State.Theta + State.Theta - 1)))
+				State.InverseSquareSum = (1 / State.ExpectedB) ^ 2 + (1 / State.ExpectedC) ^ 2 - (1 / State.ExpectedA) ^ 2 - (1 / State.ExpectedD) ^ 2
+				State.QuadraticCoeff = State.QuadraticCoeffX * ((Data.Table_TP - State.ExpectedA + 0.5) ^ 2 * State.InverseSquareSum - 2 * State.VarInv * (Data.Table_TP - State.ExpectedA + 0.5))
+				State.Theta = State.Theta - State.QuadraticConst / State.QuadraticCoeff
 				' An overshoot to zero or below restarts the upper search at 1.1 times its
 				' starting limit.
-				If (State.OddsRatio <= 0.0) Then
-					State.OddsRatio = Data.Table_ORUpper95 * 1.1
+				If (State.Theta <= 0.0) Then
+					State.Theta = Data.Table_ORUpper95 * 1.1
 				End If
 			End If
 		Next Iteration
-		Data.Table_ORUpper95 = State.OddsRatio
-		If (State.OddsRatio <> 1.0) Then
-			If (State.FittedC > 0.0 And State.N1 > 0.0) Then
-				Data.Table_RelativeRiskUpper95 = State.FittedA * State.N2 / (State.FittedC * State.N1)
+		Data.Table_ORUpper95 = State.Theta
+		If (State.Theta <> 1.0) Then
+			If (State.ExpectedC > 0.0 And State.MarginAC > 0.0) Then
+				Data.Table_RelativeRiskUpper95 = State.ExpectedA * State.MarginBD / (State.ExpectedC * State.MarginAC)
 			End If
 		Else
 			Data.Table_RelativeRiskUpper95 = 1.0

@@ -21,13 +21,13 @@ Module IntervalCalculator
         ' At Delta = 1 the denominator 2 * (Delta - 1) would be zero, so the call leaves B, C, Pt,
         ' Q, M and EE unchanged. Delta = 2, M1 = M2 = 5 and N = 10 give B = 25, C = sqrt(425) =
         ' 20.616 and Pt = 2.192.
-        If X.Delta <> 1 Then
-            X.B = X.Delta * (X.M1 + X.M2) + (X.N - X.M2)
-            X.C = Math.Sqrt(X.B * X.B - 4 * X.M1 * X.M2 * X.Delta * (X.Delta - 1))
-            X.Pt = (X.B - X.C) / (X.Delta + X.Delta - 2)
-            X.Q = X.M1 - X.Pt
-            X.M = X.M2 - X.Pt
-            X.EE = X.C11 - X.M1 + X.Pt
+        If X.Theta <> 1 Then
+            X.P1 = X.Theta * (X.MarginAB + X.MarginAC) + (X.MarginCD - X.MarginAC)
+            X.Gamma = Math.Sqrt(X.P1 * X.P1 - 4 * X.MarginAB * X.MarginAC * X.Theta * (X.Theta - 1))
+            X.ExpectedA = (X.P1 - X.Gamma) / (X.Theta + X.Theta - 2)
+            X.ExpectedB = X.MarginAB - X.ExpectedA
+            X.ExpectedC = X.MarginAC - X.ExpectedA
+            X.ExpectedD = X.MarginBD - X.MarginAB + X.ExpectedA
         End If
     End Sub
     ''' <summary>

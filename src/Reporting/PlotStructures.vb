@@ -2854,23 +2854,23 @@ Namespace Reporting
     ''' Only Double fields, so assignment gives a fully independent copy.
     ''' </summary>
     Public Structure IterationState
-      Public CellA As Double
-      Public CellC As Double
-      Public CellB As Double
-      Public CellD As Double
-      Public OddsRatio2 As Double
-      Public FirstRowSum As Double
-      Public SecondRowSum As Double
-      Public FirstColumnSum As Double
-      Public SecondColumnSum As Double
-      Public GrandTotal As Double
-      Public VarianceSum As Double
-      Public Coefficient As Double
-      Public SampleSize As Double
-      Public ScaleFactor As Double
-      Public SecondTerm As Double
-      Public [Step] As Double
-      Public Residual As Double
+      Public ExpectedA As Double
+      Public ExpectedC As Double
+      Public ExpectedB As Double
+      Public ExpectedD As Double
+      Public Theta As Double
+      Public MarginAB As Double
+      Public MarginCD As Double
+      Public MarginAC As Double
+      Public MarginBD As Double
+      Public Total As Double
+      Public VarInv As Double
+      Public P1 As Double
+      Public QuadraticCoeffX As Double
+      Public InverseSquareSum As Double
+      Public Gamma As Double
+      Public QuadraticCoeff As Double
+      Public QuadraticConst As Double
     End Structure
 
     ''' <summary>
