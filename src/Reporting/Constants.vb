@@ -3,7 +3,7 @@ Namespace Reporting
 ''' Many types are declared in this module.
 ''' </summary>
 
-Module Constants
+Partial Module Constants
 
     Friend Const CodeAlpha As Integer = 126
     Friend Const CodeBeta As Integer = 92
@@ -358,7 +358,7 @@ Module Constants
     ''' Not cloneable. Assigning a ChartStyle copies the Doubles, but every Object field still
     ''' points at the same object as the source.
     ''' </summary>
-    Public Structure ChartStyle
+    Partial Public Structure ChartStyle
         Public LineWeight As Double
         Public MarkerSize As Double
         Public Font As Object

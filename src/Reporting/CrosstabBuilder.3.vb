@@ -7,17 +7,17 @@ Namespace Reporting
         ''' computable stay empty.
         ''' </summary>
         Private Sub AccumulateCell(ByRef vars() As Reporting2.ConfigItem, ByRef Factor1 As Factors.FactorType, ByRef List1 As Values.ValueType, ByRef Results As Constants.PageSetupType, ByRef PF As ZENDEZO.PanelFrm)
-            Results.Style.SumOfWeights = 0.0#
-            Results.Style.MissingWeights = 0.0#
-            Results.Style.WeightedSum = 0.0#
+            Results.Style.Count = 0.0#
+            Results.Style.Missing = 0.0#
+            Results.Style.Sum = 0.0#
             Dim include As Integer
             Dim n As Integer
             Dim deviation As Double
             Results.Style.Mean = Nothing
             Results.Style.Median = Nothing
             Results.Style.StdDev = Nothing
-            Results.Style.StdError = Nothing
-            Results.Style.CoefVariation = Nothing
+            Results.Style.StdErr = Nothing
+            Results.Style.CoefVar = Nothing
             Results.Style.CoefDispersion = Nothing
             Results.Style.Minimum = Nothing
             Results.Style.Maximum = Nothing
@@ -101,14 +101,14 @@ Namespace Reporting
                             Nr = Nr + 1
                             Weights(Nr) = Weight
                             Y(Nr) = CDbl(Value)
-                            Results.Style.SumOfWeights = Results.Style.SumOfWeights + Weight
-                            Results.Style.WeightedSum = Results.Style.WeightedSum + Weight * Value
+                            Results.Style.Count = Results.Style.Count + Weight
+                            Results.Style.Sum = Results.Style.Sum + Weight * Value
                         Else
-                            Results.Style.MissingWeights = Results.Style.MissingWeights + Weight
+                            Results.Style.Missing = Results.Style.Missing + Weight
                         End If
                     Else
                         ' A zero-weight case adds one to MissingWeights, not its weight.
-                        Results.Style.MissingWeights = Results.Style.MissingWeights + 1.0#
+                        Results.Style.Missing = Results.Style.Missing + 1.0#
                     End If
                 End If
             Next j
@@ -117,7 +117,7 @@ Namespace Reporting
                 ' Nr > 0 means at least one weight above zero was added, so SumOfWeights is
                 ' positive. For example, values 10 and 20 with weights 2 and 3 give (20 + 60) / 5
                 ' = 16.
-                Mean = CDbl(Results.Style.WeightedSum / Results.Style.SumOfWeights)
+                Mean = CDbl(Results.Style.Sum / Results.Style.Count)
                 If Results.Indices(3) <> 0 Then
                     Results.Style.Mean = Mean
                 End If
@@ -181,23 +181,23 @@ Namespace Reporting
                         If Results.Style.Median <> 0.0# Then
                             ' This is the weighted mean absolute deviation from the median, as a
                             ' percentage of the median. For example, 30 / 10 / 6 * 100 = 50.
-                            Results.Style.CoefDispersion = SumAbsDev / Results.Style.SumOfWeights / Results.Style.Median * 100.0#
+                            Results.Style.CoefDispersion = SumAbsDev / Results.Style.Count / Results.Style.Median * 100.0#
                         End If
                     End If
                     If (Results.Indices(5) Or Results.Indices(8) Or Results.Indices(6)) <> 0 Then
                         ' The denominator is SumOfWeights - 1, so a total weight of 1 or less
                         ' leaves StdDev and StdError empty.
-                        If Results.Style.SumOfWeights > 1.0# Then
-                            Results.Style.StdDev = Math.Sqrt(Math.Abs(SumSqDev / (Results.Style.SumOfWeights - 1.0#)))
-                            Results.Style.StdError = Results.Style.StdDev / Math.Sqrt(Results.Style.SumOfWeights)
+                        If Results.Style.Count > 1.0# Then
+                            Results.Style.StdDev = Math.Sqrt(Math.Abs(SumSqDev / (Results.Style.Count - 1.0#)))
+                            Results.Style.StdErr = Results.Style.StdDev / Math.Sqrt(Results.Style.Count)
                         End If
                         If Results.Indices(8) <> 0 AndAlso Mean <> 0.0# Then
-                            Results.Style.CoefVariation = Results.Style.StdDev / Mean
+                            Results.Style.CoefVar = Results.Style.StdDev / Mean
                         End If
                     End If
                     ' Minimum, maximum and range are reported only when the total weight is at
                     ' least 1.
-                    If Results.Style.SumOfWeights >= 1.0# Then
+                    If Results.Style.Count >= 1.0# Then
                         Results.Style.Minimum = MinValue
                         Results.Style.Maximum = MaxValue
                         Results.Style.Range = MaxValue - MinValue
