@@ -267,12 +267,12 @@ Partial Module ColorPalette
 #Region "Nested Type: PrintOptions"
 
     Public Structure PrintOptions
-        Dim Rows As Integer
-        Dim Columns As Integer
-        Dim Depth As Integer
-        Dim FrontSymbols() As LegendStructures.SymbolStructure
-        Dim SideSymbols() As LegendStructures.SymbolStructure
-        Dim Symbols() As LegendStructures.SymbolStructure
+        Dim TotalCount As Integer
+        Dim FirstSetCount As Integer
+        Dim SecondSetCount As Integer
+        Dim FirstSet() As LegendStructures.SymbolStructure
+        Dim SecondSet() As LegendStructures.SymbolStructure
+        Dim Pnt() As LegendStructures.SymbolStructure
     End Structure
 
 #End Region

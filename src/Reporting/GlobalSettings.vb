@@ -4,7 +4,7 @@ Namespace Reporting
     ''' order written, on first use of any member, and an exception thrown by one of them makes
     ''' every member of the module unusable.
     ''' </summary>
-    Module GlobalSettings
+    Partial Module GlobalSettings
 
         ''' <summary>
         ''' Arrays declared without bounds stay Nothing until ReDim'd, so .Length or indexing before

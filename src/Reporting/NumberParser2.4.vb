@@ -60,7 +60,7 @@ Partial Module NumberParser2
         GlobalSettings.DefaultPrintOptions.TotalCount = 70
         GlobalSettings.DefaultPrintOptions.FirstSetCount = 20
         GlobalSettings.DefaultPrintOptions.SecondSetCount = 20
-        ReDim GlobalSettings.DefaultPrintOptions.Symbols(GlobalSettings.DefaultPrintOptions.TotalCount)
+        ReDim GlobalSettings.DefaultPrintOptions.Pnt(GlobalSettings.DefaultPrintOptions.TotalCount)
         ReDim GlobalSettings.DefaultPrintOptions.FirstSet(GlobalSettings.DefaultPrintOptions.FirstSetCount)
         ReDim GlobalSettings.DefaultPrintOptions.SecondSet(GlobalSettings.DefaultPrintOptions.SecondSetCount)
         ' Runs only after the three arrays have been sized.
@@ -87,7 +87,7 @@ Partial Module NumberParser2
         ' non-null but hold no 1-based entries.
         GlobalSettings.PreviewPrintOptions.FirstSetCount = 0
         GlobalSettings.PreviewPrintOptions.SecondSetCount = 0
-        ReDim GlobalSettings.PreviewPrintOptions.Symbols(GlobalSettings.PreviewPrintOptions.TotalCount)
+        ReDim GlobalSettings.PreviewPrintOptions.Pnt(GlobalSettings.PreviewPrintOptions.TotalCount)
         ReDim GlobalSettings.PreviewPrintOptions.FirstSet(GlobalSettings.PreviewPrintOptions.FirstSetCount)
         ReDim GlobalSettings.PreviewPrintOptions.SecondSet(GlobalSettings.PreviewPrintOptions.SecondSetCount)
         'End Formula

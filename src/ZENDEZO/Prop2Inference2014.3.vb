@@ -81,7 +81,7 @@ Partial Public NotInheritable Class Prop2Inference2014
             End If
         End If
 
-        _bootSettings.Azero = GlobalSettings.Epsilon
+        _bootSettings.Azero = GlobalSettings.TinyEpsilon
         ' Caps Azero at 1e-20; a larger epsilon is replaced, a smaller one is kept.
         If (_bootSettings.Azero > 1.0E-20) Then _bootSettings.Azero = 1.0E-20
         _bootSettings.Nb = CInt(SpecialFunctions.ToDouble2(_panelObjects(23).V(0)))

@@ -1,0 +1,31 @@
+Namespace Reporting
+    Partial Module GlobalSettings
+
+        ''' <summary>
+        ''' The program's colour table is kept in DefaultBorder (InitializeColorTables fills it);
+        ''' the plot and form code reads it under these two names.
+        ''' </summary>
+        Public ReadOnly Property ColorPalette As Reporting.ColorPalette.BorderStyle2
+            Get
+                Return DefaultBorder
+            End Get
+        End Property
+
+        Public ReadOnly Property DefaultColorPalette As Reporting.ColorPalette.BorderStyle2
+            Get
+                Return DefaultBorder
+            End Get
+        End Property
+
+        ''' <summary>The radius symbols and pie slices are scaled by.</summary>
+        Public DefaultSymbolRadius As Single
+
+        ''' <summary>The violin plot's save dialog: the folder last saved to and the files saved so far.</summary>
+        Public LastDirectory2 As String
+        Public SaveCount As Integer
+
+        ''' <summary>1 while the violin plot's option panel is locked open.</summary>
+        Public LockState As Integer
+
+    End Module
+End Namespace
