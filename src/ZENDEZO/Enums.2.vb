@@ -3,7 +3,7 @@ Namespace ZENDEZO
 ''' Types declared in a Module are reached by their own name wherever ZENDEZO is in scope, with no
 ''' Enums prefix.
 ''' </summary>
-Public Module Enums
+Partial Public Module Enums
 #Region "App"
     Enum _YesNo
         ''' <summary>
