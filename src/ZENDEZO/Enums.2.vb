@@ -201,6 +201,9 @@ Partial Public Module Enums
         Custom
         Base
         Group
+        ' ValueType 1 takes group 0's value for every group (PieChartDrawing).
+        SingleValue = Base
+        MultiValue = Group
     End Enum
     Enum OrientationChoice
         H = 0
@@ -1014,6 +1017,12 @@ Partial Public Module Enums
 
         ArrowAcross = -34
 
+        NoSymbol = Blank
+        None = Blank
+        Circles = Circle
+        CircleSymbol = Circle
+        Squares = Square
+        Diamonds = Diamond
     End Enum
 
     Enum _BrushTypes
@@ -1785,6 +1794,8 @@ Partial Public Module Enums
         X = 0
         Y = 1
         Z = 2
+        XAxis = X
+        YAxis = Y
     End Enum
     Enum _AxisComponents
         ''' <summary>
@@ -2832,6 +2843,8 @@ Partial Public Module Enums
         VertGridFromHortAxis = 3
         HortGridFromVertAxis = 5
         DontSwitchDiagonal = 16
+        vbHorizontal = Horizontal
+        vbVertical = Vertical
     End Enum
     Enum _LineStartType
         Edge = 0
@@ -2858,6 +2871,8 @@ Partial Public Module Enums
         Group = 1
         Multiple = 2
         Axis = 3
+        Groups = Group
+        [Single] = SingleBase
     End Enum
     Enum _ObjectNumType
         One = 1
@@ -3281,6 +3296,8 @@ Partial Public Module Enums
         None = 0
         Delta = 1
         Bounds = 2
+        UpperAndLower = Bounds
+        UpperBoundOnly = 3
     End Enum
     Enum _ViolinPlotDrawOrder
         Ignore = -1
@@ -3331,6 +3348,14 @@ Partial Public Module Enums
         Fourth = 3
         Fifth = 4
         Sixth = 5
+        First = First2
+        Slot0 = 0
+        Slot1 = 1
+        Slot2 = 2
+        Slot3 = 3
+        Slot4 = 4
+        Slot5 = 5
+        Slot6 = 6
     End Enum
 #End Region
 
