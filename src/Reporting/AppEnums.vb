@@ -331,7 +331,7 @@ Partial Module AppEnums
 
     ''' <summary>The sheet options saved with a data file.</summary>
     <Serializable()>
-    Public Structure GroupByDefinition
+    Partial Public Structure GroupByDefinition
         Public IsEnabled As Boolean
         Public ShowDetails As Boolean
         Public Filter As FilterType
