@@ -17,6 +17,20 @@ Namespace Reporting
             End Get
         End Property
 
+        ''' <summary>The screen settings of the user, kept in CurrentUserInfo (IsHighDpi is read there too).</summary>
+        Public ReadOnly Property DpiOptions As Reporting2.ResultPoint
+            Get
+                Return CurrentUserInfo
+            End Get
+        End Property
+
+        ''' <summary>The primary symbol-shape table, kept in TitleTextFormat (InitializeCodeTables fills its codes).</summary>
+        Public ReadOnly Property PrimaryCodeTable As LegendStructures.TextFormat
+            Get
+                Return TitleTextFormat
+            End Get
+        End Property
+
         ''' <summary>The radius symbols and pie slices are scaled by.</summary>
         Public DefaultSymbolRadius As Single
 
