@@ -266,7 +266,7 @@ Partial Module ColorPalette
 
 #Region "Nested Type: PrintOptions"
 
-    Public Structure PrintOptions
+    Partial Public Structure PrintOptions
         Dim TotalCount As Integer
         Dim FirstSetCount As Integer
         Dim SecondSetCount As Integer
