@@ -3109,6 +3109,14 @@ Partial Public Module Enums
         MeansPlot = 5
         DiffsPlot = 6
         DiffsPlot1 = 7
+        XYMeanCollapsed = 8
+        XYCollapsed = 9
+        MeanDeviationErrorBar = 10
+        StandardDeviationErrorBar = 11
+        TukeySetEst = 12
+        TukeySetFin = 13
+        TukeySetEstCL = 14
+        TukeySetFinCL = 15
     End Enum
     Enum _PtileSegType
         None = 0
@@ -3327,6 +3335,14 @@ Partial Public Module Enums
         ExtraSymbols = 19
         Notes = 20
         Legend = 21
+        EPMean = 22
+        EPMedian = 23
+        EPQuartile = 24
+        EPPoints = 25
+        EPLine = 26
+        EPHist = 27
+        GridLines = 28
+        ReferenceLines = 29
     End Enum
     Enum _WeightType
         Fixed = 0
