@@ -26,6 +26,26 @@ Partial Module AppEnums
                 Return IsEnabled
             End Get
         End Property
+
+        ''' <summary>Set while the sheet is rewritten, so the filter is not run again.</summary>
+        Public NoUpdate As Boolean
+
+        ''' <summary>The filter has at least one condition.</summary>
+        Public ReadOnly Property HasConditions As Boolean
+            Get
+                Return Filter.NumConditions > 0
+            End Get
+        End Property
+
+        ''' <summary>A refresh of the filtered listing is due: RefreshNeeded, set under this name by the undo actions.</summary>
+        Public Property IsRefreshPending As Boolean
+            Get
+                Return RefreshNeeded
+            End Get
+            Set(value As Boolean)
+                RefreshNeeded = value
+            End Set
+        End Property
     End Structure
 
     ''' <summary>The row range a filter runs over, the row it is at and the variables it reads.</summary>
