@@ -182,7 +182,7 @@ Namespace Reporting
                 ' X is read as an OLE color and converted with FromOle. The property is set
                 ' late-bound by name, so a control or member that does not exist fails only at run
                 ' time.
-                CallByName(CObj(FormHndl.Controls(StringTable.ReadString(565920)))(I), StringTable.ReadString(565852), CallType.Let, System.Drawing.ColorTranslator.FromOle(Plot.Colors(I).X))
+                CallByName(CObj(FormHndl.Controls(StringTable.ReadString(565920)))(I), StringTable.ReadString(565852), CallType.Let, System.Drawing.ColorTranslator.FromOle(Plot.Colors(I).BaseType))
                 ' CSpec is passed unconverted to the second control array.
                 CallByName(CObj(FormHndl.Controls(StringTable.ReadString(565929)))(I), StringTable.ReadString(294819), CallType.Let, Plot.Levels(I))
             Next

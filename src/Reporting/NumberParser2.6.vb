@@ -300,7 +300,7 @@ Partial Module NumberParser2
             Next
             For index = 1 To 10
                 With target.Colors(index)
-                    .X = SpecialFunctions.ParseDouble(elements(index + 10))
+                    .BaseType = SpecialFunctions.ParseDouble(elements(index + 10))
                     ' Called after X is assigned, so it sees the stored value.
                     ResetColor(target.Colors(index))
                 End With

@@ -492,7 +492,7 @@ Partial Module NumberParser2
         Dim stepNo As Integer
         Dim baseColor As Integer
 
-        groups(0).X = baseColor
+        groups(0).BaseType = baseColor
 
         AdjustColorIndex(-1, 1, groups(0))
 

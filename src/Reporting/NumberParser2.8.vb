@@ -235,7 +235,7 @@ Partial Module NumberParser2
             settings += colors.Levels(index) & StringTable.ReadString(78222)
         Next index
         For index = 1 To 10
-            settings += colors.Colors(index).X & StringTable.ReadString(78222)
+            settings += colors.Colors(index).BaseType & StringTable.ReadString(78222)
         Next index
         settings += CStr(colors.NumColors)
         ImageFactory.WriteValue(ImageFactory.GridArea.Default2, StringTable.ReadString(130661), key, settings, True)

@@ -183,7 +183,7 @@ Partial Module NumberParser2
                 Next
             Case 1      'Modify
                 For iCnt = 1 To nColors
-                    outColors(iCnt) = userColors(1).X
+                    outColors(iCnt) = userColors(1).BaseType
                 Next
 
             Case Else       'interpolate between user colors
@@ -191,7 +191,7 @@ Partial Module NumberParser2
                 ' are and nothing is blended.
                 If nColors <= method Then
                     For iCnt = 1 To nColors
-                        outColors(iCnt) = userColors(iCnt).X
+                        outColors(iCnt) = userColors(iCnt).BaseType
                     Next
                 Else
                     SubIcol = method - 1
@@ -210,7 +210,7 @@ Partial Module NumberParser2
                         Select Case iInc(Ic1)
                             Case 1   'for 1 entry only
                                 iCnt = iCnt + 1
-                                outColors(iCnt) = userColors(Ic1).X
+                                outColors(iCnt) = userColors(Ic1).BaseType
                             Case Else   'for more than one entry
                                 For Ic2 = 0 To 2 'get increment
                                     ' Blending reads the split channels in C(1).A, so each key
@@ -254,9 +254,9 @@ Partial Module NumberParser2
         'REDCALC
         'Colors are integers, BBGGRR
 
-        userColor.Components(1).A(2) = userColor.X \ 65536 Mod 256 'x=the underlying color in color scale color or usercol
-        userColor.Components(1).A(1) = userColor.X \ 256 Mod 256
-        userColor.Components(1).A(0) = userColor.X Mod 256
+        userColor.Components(1).A(2) = userColor.BaseType \ 65536 Mod 256 'x=the underlying color in color scale color or usercol
+        userColor.Components(1).A(1) = userColor.BaseType \ 256 Mod 256
+        userColor.Components(1).A(0) = userColor.BaseType Mod 256
     End Sub
 
     Public Sub SetDefaultStyles()

@@ -8,5 +8,9 @@ Partial Module Reporting2
         Dim Levels() As Double
         Dim NumColors As Integer
     End Structure
+    ''' <summary>BaseType is the stop's underlying colour as an RGB integer; the colour routines of NumberParser2 build the components from it.</summary>
+    Partial Structure ColorType
+        Dim BaseType As Integer
+    End Structure
 End Module
 End Namespace

@@ -433,7 +433,7 @@ Module Reporting2
         End Function
     End Structure
     <Serializable()> _
-    Structure ColorType
+    Partial Structure ColorType
         Implements System.ICloneable
         'ColorType contains information on the colors for a particular graph.
         Dim IC As Integer
