@@ -418,7 +418,7 @@ Module Reporting2
     Structure Color3Type
         Implements System.ICloneable
 
-        Dim Channels() As Integer
+        Dim A() As Integer
 
         ''' <summary>
         ''' A Nothing array stays Nothing. Otherwise the Integer array is copied, so changing a
@@ -426,8 +426,8 @@ Module Reporting2
         ''' </summary>
         Friend Function Clone() As Object Implements ICloneable.Clone
             Dim S As Color3Type
-            If Me.Channels IsNot Nothing Then
-                S.Channels = CType(Me.Channels.Clone, Integer())
+            If Me.A IsNot Nothing Then
+                S.A = CType(Me.A.Clone, Integer())
             End If
             Return S
         End Function
