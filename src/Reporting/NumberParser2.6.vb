@@ -300,14 +300,14 @@ Partial Module NumberParser2
             Next
             For index = 1 To 10
                 With target.Colors(index)
-                    .X = SpecialFunctions.ParseDouble(elements(index + 10))
+                    .BaseType = SpecialFunctions.ParseDouble(elements(index + 10))
                     ' Called after X is assigned, so it sees the stored value.
                     ResetColor(target.Colors(index))
                 End With
             Next
             ' Colour mode is not stored with the set and comes from the template instead.
             target.ColorMode = template.ColorMode
-            target.ColorCount = SpecialFunctions.ParseDouble(elements(21))
+            target.NumColors = SpecialFunctions.ParseDouble(elements(21))
         End If
     End Sub
     Public Sub InitializeColorTables()

@@ -3,7 +3,7 @@ Namespace ZENDEZO
 ''' Types declared in a Module are reached by their own name wherever ZENDEZO is in scope, with no
 ''' Enums prefix.
 ''' </summary>
-Public Module Enums
+Partial Public Module Enums
 #Region "App"
     Enum _YesNo
         ''' <summary>
@@ -201,6 +201,9 @@ Public Module Enums
         Custom
         Base
         Group
+        ' ValueType 1 takes group 0's value for every group (PieChartDrawing).
+        SingleValue = Base
+        MultiValue = Group
     End Enum
     Enum OrientationChoice
         H = 0
@@ -1014,6 +1017,12 @@ Public Module Enums
 
         ArrowAcross = -34
 
+        NoSymbol = Blank
+        None = Blank
+        Circles = Circle
+        CircleSymbol = Circle
+        Squares = Square
+        Diamonds = Diamond
     End Enum
 
     Enum _BrushTypes
@@ -1785,6 +1794,8 @@ Public Module Enums
         X = 0
         Y = 1
         Z = 2
+        XAxis = X
+        YAxis = Y
     End Enum
     Enum _AxisComponents
         ''' <summary>
@@ -2832,6 +2843,8 @@ Public Module Enums
         VertGridFromHortAxis = 3
         HortGridFromVertAxis = 5
         DontSwitchDiagonal = 16
+        vbHorizontal = Horizontal
+        vbVertical = Vertical
     End Enum
     Enum _LineStartType
         Edge = 0
@@ -2858,6 +2871,8 @@ Public Module Enums
         Group = 1
         Multiple = 2
         Axis = 3
+        Groups = Group
+        [Single] = SingleBase
     End Enum
     Enum _ObjectNumType
         One = 1
@@ -3103,6 +3118,14 @@ Public Module Enums
         MeansPlot = 5
         DiffsPlot = 6
         DiffsPlot1 = 7
+        XYMeanCollapsed = 8
+        XYCollapsed = 9
+        MeanDeviationErrorBar = 10
+        StandardDeviationErrorBar = 11
+        TukeySetEst = 12
+        TukeySetFin = 13
+        TukeySetEstCL = 14
+        TukeySetFinCL = 15
     End Enum
     Enum _PtileSegType
         None = 0
@@ -3290,6 +3313,8 @@ Public Module Enums
         None = 0
         Delta = 1
         Bounds = 2
+        UpperAndLower = Bounds
+        UpperBoundOnly = 3
     End Enum
     Enum _ViolinPlotDrawOrder
         Ignore = -1
@@ -3319,6 +3344,14 @@ Public Module Enums
         ExtraSymbols = 19
         Notes = 20
         Legend = 21
+        EPMean = 22
+        EPMedian = 23
+        EPQuartile = 24
+        EPPoints = 25
+        EPLine = 26
+        EPHist = 27
+        GridLines = 28
+        ReferenceLines = 29
     End Enum
     Enum _WeightType
         Fixed = 0
@@ -3340,6 +3373,14 @@ Public Module Enums
         Fourth = 3
         Fifth = 4
         Sixth = 5
+        First = First2
+        Slot0 = 0
+        Slot1 = 1
+        Slot2 = 2
+        Slot3 = 3
+        Slot4 = 4
+        Slot5 = 5
+        Slot6 = 6
     End Enum
 #End Region
 
