@@ -2882,6 +2882,7 @@ Partial Public Module Enums
     ''' <summary>A text line's VertAlign: 0 aligns the text by its top, as the legend entries set it.</summary>
     Enum _VertAlign
         Top = 0
+        Top_Renamed = 0
     End Enum
     Enum _Z3Type
         One = 1

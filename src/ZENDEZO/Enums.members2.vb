@@ -144,9 +144,6 @@ Partial Public Module Enums
     Enum CurveFit
         noFit = 0
     End Enum
-    Enum _VertAlign
-        Top_Renamed = 0
-    End Enum
     Enum _SymbolDisplayType
         SymbolType = 0
     End Enum
