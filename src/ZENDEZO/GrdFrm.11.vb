@@ -351,7 +351,7 @@ Partial Public NotInheritable Class GrdFrm
         Dim panelButton As System.Windows.Forms.Control = Button03
         ToolTipHelper.SetToolTip(HelpToolTip, panelButton, If(expanded, StringTable.ReadString(279826), StringTable.ReadString(279791)))
         ' The button is written back after its tooltip is set.
-        Button03 = CType(panelButton, RenlevoControls.ButtonOrange)
+        Button03 = CType(panelButton, RenlevoControls.ButtonNC)
 
     End Sub
 

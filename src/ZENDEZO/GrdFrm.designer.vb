@@ -406,6 +406,9 @@ Partial Class GrdFrm
     Friend Function GetMenuItemQuinary() As System.Windows.Forms.ToolStripMenuItem
         Return MenuItemQuinary
     End Function
+    Friend Function GetSeparatorMain() As System.Windows.Forms.ToolStripSeparator
+        Return formulaSeparator2
+    End Function
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.
