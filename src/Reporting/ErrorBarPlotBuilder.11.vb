@@ -221,7 +221,7 @@ Partial Friend NotInheritable Class ErrorBarPlotBuilder
                         ' Slopes holding the sentinel are left out of the equation completely,
                         ' along with their separator.
                         If .YSlopes(XInd) <> -1.7E+308 Then
-                            TextStr = TextStr + ProcDataHelpers.GetVarDisplayName(Options.XVars(XInd), Count, 0) & StringTable.ReadString(566560) & ListSamples.FormatNumberValue(.YSlopes(XInd), Options.Fmt(5)) & RegCoefStr & Values.PrimaryText & StringTable.ReadString(50523)
+                            TextStr = TextStr + ProcDataHelpers.GetVarDisplayName(Options.XVars(XInd), Count, 0) & StringTable.ReadString(566560) & ListSamples.FormatNumberValue(.YSlopes(XInd), Options.Fmt(5)) & RegCoefStr & Reporting.Values.PrimaryText & StringTable.ReadString(50523)
                         End If
 
                     End If
