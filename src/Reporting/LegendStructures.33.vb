@@ -618,7 +618,7 @@ Partial Module LegendStructures
         Public Ratio As Double
     End Structure
 
-    Public Structure TextFormat
+    Partial Public Structure TextFormat
         Public Index As Integer
         Public Members() As Integer
     End Structure

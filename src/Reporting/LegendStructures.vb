@@ -6,7 +6,7 @@ Partial Module LegendStructures
     ''' LocalizedTextSix and read back in the same order by Load.
     ''' </summary>
     <Serializable()>
-    Structure ActiveLineStructure : Implements ICloneable
+    Partial Structure ActiveLineStructure : Implements ICloneable
         Public Version As Int32
         Public Active As Int32
         Public Line As LineGroupsStructure
