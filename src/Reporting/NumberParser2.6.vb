@@ -246,11 +246,11 @@ Partial Module NumberParser2
         End Select
         ' Lets the panel repaint before the busy wait blocks the message loop.
         Application.DoEvents()
-        startTime = Timer
+        startTime = DateAndTime.Timer
         ' Capped at a million iterations, so a large delay may end early. Timer resets at
         ' midnight, and Abs turns that jump into a large gap, which also ends the wait.
         For counter = 1 To 1000000
-            currentTime = Timer
+            currentTime = DateAndTime.Timer
             If Abs(currentTime - startTime) > delay Then Exit For
         Next
         Select Case controlKind
@@ -261,9 +261,9 @@ Partial Module NumberParser2
                 ' restoring.
                 CallByName(CObj(panel.Controls(StringTable.ReadString(565920)))(index), StringTable.ReadString(565852), CallType.Let, ColorTranslator.FromOle(GlobalSettings.CharacterWidths(15)))
                 Application.DoEvents()
-                startTime = Timer
+                startTime = DateAndTime.Timer
                 For counter = 1 To 1000000
-                    currentTime = Timer
+                    currentTime = DateAndTime.Timer
                     If Abs(currentTime - startTime) > delay Then Exit For
                 Next
         End Select
