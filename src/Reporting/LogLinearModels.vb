@@ -6,7 +6,7 @@ Namespace Reporting
 ''' terms and degrees of freedom), the tests and least-squares means of a term, sub-models,
 ''' row counts, ranges and the grid search state.
 ''' </summary>
-Module LogLinearModels
+Partial Module LogLinearModels
 
     Public Enum MultipleTestMethod As Integer
         NoAdjustment = 0
@@ -200,7 +200,7 @@ Module LogLinearModels
 
     ''' <summary>A model: its variables, terms, columns (df) and labels.</summary>
     <Serializable()>
-    Public Structure MdlModelType : Implements ICloneable
+    Partial Public Structure MdlModelType : Implements ICloneable
         Public MyType As Integer
         Public InModel As String
         Public OutModel As String
