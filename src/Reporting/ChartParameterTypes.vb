@@ -3,7 +3,7 @@ Namespace Reporting
 ''' The module is Friend, so these constants are visible only inside the assembly, even though the
 ''' structures in it are Public.
 ''' </summary>
-Friend Module ChartParameterTypes
+Partial Friend Module ChartParameterTypes
     Friend Const ReportTag As String = "5qyW"
     Friend Const PlotWidthLimit As Integer = 160
     Friend Const PlotHeightLimit As Integer = 79
@@ -899,7 +899,7 @@ Friend Module ChartParameterTypes
             Return Me.Clone()
         End Function
     End Structure
-    <Serializable()> Public Structure QCXbarParmsType
+    <Serializable()> Partial Public Structure QCXbarParmsType
         Implements ICloneable
 
         'General Section
