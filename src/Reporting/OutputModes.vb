@@ -6,7 +6,7 @@ Namespace Reporting
 ''' choices, a grouping variable or treatment group with its levels, arms and allocation, and
 ''' the data set of a run (its groups, sections, strata and panels and the report options).
 ''' </summary>
-Module OutputModes
+Partial Module OutputModes
 
     Public Enum LayoutStyle As Integer
         Total = 0
@@ -82,7 +82,7 @@ Module OutputModes
 
     ''' <summary>The subject total a stratum aims at (bvar), its share of the whole and its tag.</summary>
     <Serializable()>
-    Public Structure StratumTarget
+    Partial Public Structure StratumTarget
         Public bvar As Integer
         Public ratio As Double
         Public tag As String
