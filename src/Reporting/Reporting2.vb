@@ -205,7 +205,7 @@ Module Reporting2
         End Function
     End Structure
 
-    Public Structure SimulationParams
+    Partial Public Structure SimulationParams
         Implements System.ICloneable
         Public ParamCount As Integer
         Public ParamValue1 As Double
@@ -240,7 +240,7 @@ Module Reporting2
         ''' structure but left out here arrives as zero in the copy.
         ''' </summary>
         Public Function Clone() As Object Implements System.ICloneable.Clone
-            Dim X As SimulationParams
+            Dim X As SimulationParams = Me
             X.ParamCount = Me.ParamCount
             X.ParamValue1 = Me.ParamValue1
             X.ParamValue2 = Me.ParamValue2
@@ -1393,7 +1393,7 @@ Module Reporting2
         Dim Value As Integer
         Dim Label As String
     End Structure
-    Structure GroupRecord
+    Partial Structure GroupRecord
         Dim Values() As Double
         Dim Items() As Object
         Dim Labels() As String
