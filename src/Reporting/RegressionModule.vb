@@ -1451,7 +1451,7 @@ Module RegressionModule
 	''' <summary>
 	''' This holds only Double fields, so plain assignment already gives a fully independent copy.
 	''' </summary>
-	Public Structure AxisSettings
+	Partial Public Structure AxisSettings
 		Public Value01 As Double
 		Public Value02 As Double
 		Public Value03 As Double
