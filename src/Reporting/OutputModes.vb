@@ -85,7 +85,7 @@ Partial Module OutputModes
     Partial Public Structure StratumTarget
         Public bvar As Integer
         Public ratio As Double
-        Public tag As String
+        Public tag() As Integer
     End Structure
 
     ''' <summary>One run of a randomization or listing: its method, groups, strata and report options.</summary>

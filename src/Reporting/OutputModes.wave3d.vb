@@ -10,7 +10,7 @@ Partial Module OutputModes
         Public freq(), reps() As Double
         ''' <summary>How many subjects each case received (1 To bcase).</summary>
         Public max() As Integer
-        ''' <summary>The assigned subjects (1 To bvar): their id, label and cluster number.</summary>
+        ''' <summary>The assigned subjects (1 To bvar): their id, label, cluster number and order (tag).</summary>
         Public ID(), datael() As String
         Public cluster() As Integer
         ''' <summary>The cluster count and sizes of a cluster assignment, and whether it met the size exactly.</summary>
@@ -23,6 +23,7 @@ Partial Module OutputModes
             ReDim Preserve ID(bvar)
             ReDim Preserve datael(bvar)
             ReDim Preserve cluster(bvar)
+            ReDim Preserve tag(bvar)
         End Sub
     End Structure
 
