@@ -5,7 +5,7 @@ Partial Friend NotInheritable Class AnalysisEngine
         Panel = panelForm
         AutoReportModule.InitRuler(HeSetting.TitleRuler)
         StatTestReporter.InitializeTables(Stats)
-        Cursor.Current = Cursors.WaitCursor
+        System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
         GlobalSettings.UpdateErrorCode = 0
         ' From here on, a runtime error jumps to Fatal, which shows the error and resumes at
         ' ErrLabel so that the cursor and output view are still restored. Errors in the steps
@@ -142,14 +142,14 @@ Partial Friend NotInheritable Class AnalysisEngine
         End If
 ErrLabel:
         If Opt4 = 0 Then AutoReportModule.RestoreOutputView(True)
-        Cursor.Current = Cursors.Default
+        System.Windows.Forms.Cursor.Current = Cursors.Default
         Exit Sub
 Fatal:
-        Cursor.Current = Cursors.Default
+        System.Windows.Forms.Cursor.Current = Cursors.Default
         SeriesModule.ShowErrorMessage()
         Resume ErrLabel
 ErrorFound:
-        Cursor.Current = Cursors.Default
+        System.Windows.Forms.Cursor.Current = Cursors.Default
         SeriesModule.ShowFatalMessage(ErrorMessage)
     End Sub
 

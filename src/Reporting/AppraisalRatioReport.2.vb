@@ -9,7 +9,7 @@ Partial Friend NotInheritable Class AppraisalRatioReport
         PanelObjects = panelObjs
         ParentPanel = panelForm
         AutoReportModule.InitRuler(_outputState.TitleRuler)
-        Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
         GlobalSettings.UpdateErrorCode = 0 'Ratios are not being adjusted
 
@@ -233,7 +233,7 @@ Partial Friend NotInheritable Class AppraisalRatioReport
                     If Code = Offset Then
                         GoTo L2
                     Else
-                        Cursor.Current = System.Windows.Forms.Cursors.Default
+                        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
                         MsgBox(Pattern)
                         Pattern = ""
                     End If
@@ -271,14 +271,14 @@ Partial Friend NotInheritable Class AppraisalRatioReport
 
 L0:
         AutoReportModule.RestoreOutputView(True)
-        Cursor.Current = System.Windows.Forms.Cursors.Default
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         Exit Sub
 
-L1:     Cursor.Current = System.Windows.Forms.Cursors.Default
+L1:     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         SeriesModule.ShowErrorMessage()
         Resume L0
 ' Validation failures jump here with Pattern set; this path ends the sub after the message.
-L2:     Cursor.Current = System.Windows.Forms.Cursors.Default
+L2:     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         SeriesModule.ShowFatalMessage(Pattern)
 
     End Sub

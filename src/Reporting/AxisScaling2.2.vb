@@ -117,7 +117,7 @@ Partial Module AxisScaling2
             d.Break(i).Varin = SpecParser.ParseSingleIndex(0, TempArray(72).V(0))
         Next
 
-        CellClassifier.GetFactorVariables(d.BreakParams, d.Break, d.BreakValues, False, False, 0, True)
+        CellClassifier.MLBreaks(d.BreakParams, d.Break, d.BreakValues, False, False, 0, True)
 
         If d.BreakParams.NumBreaks > 0 Then
 

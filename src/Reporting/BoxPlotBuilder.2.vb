@@ -129,7 +129,7 @@ Partial Friend NotInheritable Class BoxPlotBuilder
 			Next _selectedFactor
 		End If
 
-		CellClassifier.BuildBreakTable(_breakParameters, _factors, _factorLevelTable, False, False, 0, True) 'number of breaks variables up to 5
+		CellClassifier.MLBreaks(_breakParameters, _factors, _factorLevelTable, False, False, 0, True) 'number of breaks variables up to 5
 
 		GlobalSettings.CurrentSheetFormat.ExtraRows = 100 'default percentile
 

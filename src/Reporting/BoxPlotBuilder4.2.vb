@@ -157,7 +157,7 @@ Partial Friend NotInheritable Class BoxPlotBuilder4
             Next CurrentFactorIndex
         End If
 
-        CellClassifier.ExtractBreaks(BreakParams, Factors, FactorLevels, False, False, 0, True)
+        CellClassifier.MLBreaks(BreakParams, Factors, FactorLevels, False, False, 0, True)
 
         GlobalSettings.CurrentSheetFormat.ExtraRows = 100
         ChartHelpers.PollForCancel()

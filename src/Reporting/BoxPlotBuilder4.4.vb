@@ -163,18 +163,18 @@ Namespace Reporting
             ShapiroWilk.ComputeW(RowIndices(1), GroupOneData, Correlation, Intercept, errCode)
             ShapiroWilk.ComputeW(RowIndices(2), GroupTwoData, Slope, RSquared, errCode)
 
-            If SeriesItems(0).Output.Active <> 0 Then
-                SeriesItems(0).GroupOneStats = GroupOneStats
+            If SeriesItems(0).Boot.Active <> 0 Then
+                SeriesItems(0).FirstGroupStats = GroupOneStats
                 With SeriesItems(0)
                     ' ReDim gives the item new arrays, which are then filled element by element.
                     ' The item therefore does not share storage with GroupOneData or GroupTwoData.
-                    ReDim .GroupOneData(CInt(GroupOneStats.N))
-                    For DecimalPlaces = 1 To CInt(GroupOneStats.N) : .GroupOneData(DecimalPlaces) = GroupOneData(DecimalPlaces) : Next DecimalPlaces
+                    ReDim .Data(CInt(GroupOneStats.N))
+                    For DecimalPlaces = 1 To CInt(GroupOneStats.N) : .Data(DecimalPlaces) = GroupOneData(DecimalPlaces) : Next DecimalPlaces
                 End With
-                SeriesItems(0).GroupTwoStats = GroupTwoStats
+                SeriesItems(0).ComparisonStatistics = GroupTwoStats
                 With SeriesItems(0)
-                    ReDim .GroupTwoData(CInt(GroupTwoStats.N))
-                    For DecimalPlaces = 1 To CInt(GroupTwoStats.N) : .GroupTwoData(DecimalPlaces) = GroupTwoData(DecimalPlaces) : Next DecimalPlaces
+                    ReDim .Data2(CInt(GroupTwoStats.N))
+                    For DecimalPlaces = 1 To CInt(GroupTwoStats.N) : .Data2(DecimalPlaces) = GroupTwoData(DecimalPlaces) : Next DecimalPlaces
 
                 End With
                 Call MultiGroupAnalysis.ComputeBootstrapLimitsLocal( _

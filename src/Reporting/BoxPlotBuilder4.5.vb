@@ -13,18 +13,18 @@ Partial Friend NotInheritable Class BoxPlotBuilder4
 
         ' With Active at 0 no histogram is drawn, LabelColumn stays 0, and the plot section is
         ' skipped.
-        If SeriesItems(0).Data.Active <> 0 Then
+        If SeriesItems(0).Boot.Active <> 0 Then
             S = ""
 
-            PlotRenderer2.ShowHistogram(S, PanelObjects(44).V(0), PanelObjects(45).V(0), PanelObjects(44).PlotSubType, LabelColumn, GroupTwoLabels, SeriesItems(0).Data.Nb, SeriesItems(0).Data.T2B.Diff.X, StringTable.ReadString(39448), StringTable.ReadString(1209151), ReportPanel, 0)
-
-            S = ""
-
-            PlotRenderer2.ShowHistogram(S, PanelObjects(44).V(0), PanelObjects(45).V(0), PanelObjects(44).PlotSubType, LabelColumn, GroupTwoLabels, SeriesItems(0).Data.Nb, SeriesItems(0).Data.T2B.M1.X, StringTable.ReadString(39448), StringTable.ReadString(1397486), ReportPanel, 0)
+            PlotRenderer2.ShowHistogram(S, PanelObjects(44).V(0), PanelObjects(45).V(0), PanelObjects(44).PlotSubType, LabelColumn, GroupTwoLabels, SeriesItems(0).Boot.Nb, SeriesItems(0).Boot.T2B.Diff.X, StringTable.ReadString(39448), StringTable.ReadString(1209151), ReportPanel, 0)
 
             S = ""
 
-            PlotRenderer2.ShowHistogram(S, PanelObjects(44).V(0), PanelObjects(45).V(0), PanelObjects(44).PlotSubType, LabelColumn, GroupTwoLabels, SeriesItems(0).Data.Nb, SeriesItems(0).Data.T2B.M2.X, StringTable.ReadString(39448), StringTable.ReadString(1397541), ReportPanel, 0)
+            PlotRenderer2.ShowHistogram(S, PanelObjects(44).V(0), PanelObjects(45).V(0), PanelObjects(44).PlotSubType, LabelColumn, GroupTwoLabels, SeriesItems(0).Boot.Nb, SeriesItems(0).Boot.T2B.M1.X, StringTable.ReadString(39448), StringTable.ReadString(1397486), ReportPanel, 0)
+
+            S = ""
+
+            PlotRenderer2.ShowHistogram(S, PanelObjects(44).V(0), PanelObjects(45).V(0), PanelObjects(44).PlotSubType, LabelColumn, GroupTwoLabels, SeriesItems(0).Boot.Nb, SeriesItems(0).Boot.T2B.M2.X, StringTable.ReadString(39448), StringTable.ReadString(1397541), ReportPanel, 0)
         End If
 
     End Sub
@@ -33,10 +33,10 @@ Partial Friend NotInheritable Class BoxPlotBuilder4
 
 		' Pages are sized for at least 6 alpha rows, so a short alpha list still gets a
 		' full-height layout.
-		If SeriesItems(0).Data.NAlphas < 6 Then
+		If SeriesItems(0).Boot.NAlphas < 6 Then
 			PageHeight = 6
 		Else
-			PageHeight = SeriesItems(0).Data.NAlphas
+			PageHeight = SeriesItems(0).Boot.NAlphas
 		End If
 		' Five fixed rulers plus four per alpha row. For example, 3 alphas floors to 6 rows,
 		' giving 5 + 6 * 4 = 29; 10 alphas gives 5 + 10 * 4 = 45.
@@ -52,19 +52,19 @@ Partial Friend NotInheritable Class BoxPlotBuilder4
         ResultSummary = StringTable.ReadString(560258)
         'Print Summary REPORT
         'At each level of alpha.
-        MultiGroupAnalysis.WriteBootstrapTableWithExtraRow(StringTable.ReadString(834020), ResultTextTwo, ResultSummary, SeriesItems(0).Data.T2B.Diff, SeriesItems(0).Data.NAlphas, SeriesItems(0).Data.Alpha, EndRow, HeSettings)
+        MultiGroupAnalysis.WriteBootstrapTableWithExtraRow(StringTable.ReadString(834020), ResultTextTwo, ResultSummary, SeriesItems(0).Boot.T2B.Diff, SeriesItems(0).Boot.NAlphas, SeriesItems(0).Boot.Alpha, EndRow, HeSettings)
 
-        MultiGroupAnalysis.WriteBootstrapTableWithExtraRow(StringTable.ReadString(1134757), ResultTextTwo, ResultSummary, SeriesItems(0).Data.T2B.M1, SeriesItems(0).Data.NAlphas, SeriesItems(0).Data.Alpha, EndRow, HeSettings)
+        MultiGroupAnalysis.WriteBootstrapTableWithExtraRow(StringTable.ReadString(1134757), ResultTextTwo, ResultSummary, SeriesItems(0).Boot.T2B.M1, SeriesItems(0).Boot.NAlphas, SeriesItems(0).Boot.Alpha, EndRow, HeSettings)
 
-        MultiGroupAnalysis.WriteBootstrapTableWithExtraRow(StringTable.ReadString(1134770), ResultTextTwo, ResultSummary, SeriesItems(0).Data.T2B.M2, SeriesItems(0).Data.NAlphas, SeriesItems(0).Data.Alpha, EndRow, HeSettings)
+        MultiGroupAnalysis.WriteBootstrapTableWithExtraRow(StringTable.ReadString(1134770), ResultTextTwo, ResultSummary, SeriesItems(0).Boot.T2B.M2, SeriesItems(0).Boot.NAlphas, SeriesItems(0).Boot.Alpha, EndRow, HeSettings)
 
 		' CL_Type 0 selects one folder text; any other value selects the other.
-		If SeriesItems(0).Data.CL_Type = 0 Then
+		If SeriesItems(0).Boot.CL_Type = 0 Then
 			ExportFolder = StringTable.ReadString(148695)
         Else
             ExportFolder = StringTable.ReadString(954008)
         End If
-        ExportFileName = StringTable.ReadString(1397596) & ExportFolder & StringTable.ReadString(954119) & SeriesItems(0).Data.Nb & StringTable.ReadString(201514)
+        ExportFileName = StringTable.ReadString(1397596) & ExportFolder & StringTable.ReadString(954119) & SeriesItems(0).Boot.Nb & StringTable.ReadString(201514)
         AutoReportModule.AddFooterText(ExportFileName, 0, HeSettings, 0)
 
         AutoReportModule.AddFooterText(TextBuilder.FormatSeed(Percentage, IsComplete, StringTable.ReadString(566560)), 0, HeSettings, 0)

@@ -140,7 +140,7 @@ Namespace Reporting
 
             End If
 
-            CellClassifier.BuildBreakTable(BreakParms, Factors, FactorValues, False, False, 0, True)
+            CellClassifier.MLBreaks(BreakParms, Factors, FactorValues, False, False, 0, True)
 
             'Section 108a. Output to preview window
             GlobalSettings.CurrentSheetFormat.ExtraRows = 100

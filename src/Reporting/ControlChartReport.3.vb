@@ -74,13 +74,13 @@ Friend NotInheritable Partial Class ControlChartReport
 		ShapiroWilk.RunShapiroWilk(_meanStats.N, _sortedValues, _
 		  _limitValue1, _limitValue2, ErrorFlag)
 		'***************************************************************************
-		If (_chartArray(0).Options.Active <> 0.0#) Then
+		If (_chartArray(0).Boot.Active <> 0.0#) Then
 			' The chart entry gets its own copy of the sample statistics and a 1-based copy of the
 			' sorted values.
-			_chartArray(0).SampleStats = _meanStats
-			ReDim _chartArray(0).PlotArray(CInt(_chartArray(0).SampleStats.N))
-			For _currentIndex = 1 To CInt(_chartArray(0).SampleStats.N)
-				_chartArray(0).PlotArray(_currentIndex) = _sortedValues(_currentIndex)
+			_chartArray(0).FirstGroupStats = _meanStats
+			ReDim _chartArray(0).Data(CInt(_chartArray(0).FirstGroupStats.N))
+			For _currentIndex = 1 To CInt(_chartArray(0).FirstGroupStats.N)
+				_chartArray(0).Data(_currentIndex) = _sortedValues(_currentIndex)
 			Next _currentIndex
 			MultiGroupAnalysis.RunBootstrapAlternate(_chartArray(0), _panelForm)
 		End If

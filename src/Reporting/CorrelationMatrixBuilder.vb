@@ -1273,10 +1273,10 @@ Module CorrelationMatrixBuilder
         ReDim state.Proc.XObs(state.Proc.MaxColUsed)
         nobs = 0
         ReDim state.Proc.Mdl.Cat(state.Proc.NumCXVars)
-        ReDim state.Proc.A.RowUsed(state.Proc.NumRows.Total)
-        ReDim state.Proc.A.RowNM(state.Proc.NumRows.Total)
-        ReDim state.Proc.A.Row(state.Proc.NumRows.Total)
-        ReDim state.Proc.A.RowNY(state.Proc.NumRows.Total)
+        ReDim state.Proc.ArrayData.RowUsed(state.Proc.NumRows.Total)
+        ReDim state.Proc.ArrayData.RowNM(state.Proc.NumRows.Total)
+        ReDim state.Proc.ArrayData.Row(state.Proc.NumRows.Total)
+        ReDim state.Proc.ArrayData.RowNY(state.Proc.NumRows.Total)
         ' weights is sized for every row and trimmed to the kept count after the loop.
         ReDim weights(state.Proc.NumRows.Total)
         state.Proc.NumRows.Filtered = 0
@@ -1344,9 +1344,9 @@ Module CorrelationMatrixBuilder
                     ReDim obs.CI(state.Proc.NumCXVars)
                     ReDim obs.X(state.Proc.NumNXVars)
                     state.Proc.NumRows.Used = state.Proc.NumRows.Used + 1
-                    state.Proc.A.RowUsed(nobs) = y
-                    state.Proc.A.RowNM(state.Proc.NumRows.Used) = y
-                    state.Proc.A.Row(state.Proc.NumRows.Used) = y
+                    state.Proc.ArrayData.RowUsed(nobs) = y
+                    state.Proc.ArrayData.RowNM(state.Proc.NumRows.Used) = y
+                    state.Proc.ArrayData.Row(state.Proc.NumRows.Used) = y
                     If state.Proc.NumNXVars > 0 Then
                         For r = 1 To state.Proc.NumNXVars
                             value = CDbl(state.Proc.XObs(state.Proc.Mdl.Vars(r).Var.VarNo))
@@ -1403,10 +1403,10 @@ Module CorrelationMatrixBuilder
         ' Gives NumTimePoints and TimeValues from the time values of the used rows. Without a time
         ' variable these are row numbers, and they are replaced below.
         Call ChartHelpers.ExtractDistinctValues(nobs, weights, state.NumTimePoints, state.TimeValues)
-        ReDim Preserve state.Proc.A.RowUsed(nobs)
-        ReDim Preserve state.Proc.A.RowNM(state.Proc.NumRows.Used)
-        ReDim Preserve state.Proc.A.Row(state.Proc.NumRows.Used)
-        ReDim Preserve state.Proc.A.RowNY(state.Proc.NumRows.YMissing)
+        ReDim Preserve state.Proc.ArrayData.RowUsed(nobs)
+        ReDim Preserve state.Proc.ArrayData.RowNM(state.Proc.NumRows.Used)
+        ReDim Preserve state.Proc.ArrayData.Row(state.Proc.NumRows.Used)
+        ReDim Preserve state.Proc.ArrayData.RowNY(state.Proc.NumRows.YMissing)
         For m = 1 To state.Proc.NumCXVars
             o = m + state.Proc.NumNXVars
             ' Level ids depend on the order set here. This is why the second pass below looks each
@@ -1434,7 +1434,7 @@ Module CorrelationMatrixBuilder
         ' nobs is reused here as the position in state.Rows; Indices(0) and End keep the sheet
         ' row.
         For nobs = 1 To state.Proc.NumRows.Used
-            y = state.Proc.A.RowNM(nobs)
+            y = state.Proc.ArrayData.RowNM(nobs)
             Call ProcDataHelpers.LoadRowValuesOrBlank(y, state.Proc.NumVars, state.Proc.Vt, state.Proc.XObs, rowLoaded)
             If state.TimeVar.Var.VarNo > 0 Then
                 state.TimeVar.Var.Row = y

@@ -34,7 +34,7 @@ Module MixedModelKernel
         Dim productTemp(,) As Double
         '
         work = CType(state.Pool(poolNo).Hy.Clone, MixedModelData.MxM_SData2Type)
-        numXs = state.Design.NumXs
+        numXs = state.Design.Mdl.NumXs
         For parm1 = 1 To state.NumParms
             ' dMat is the derivative of the block's V with respect to parameter parm1. ReDim
             ' zeroes it for each parameter, so entries that are not written stay 0.

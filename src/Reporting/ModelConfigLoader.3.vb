@@ -68,10 +68,10 @@ Partial Module ModelConfigLoader
 			TotalRow = 0
 			ReDim .Work.Mdl.Cat(.Work.NumCXVars)
 
-			ReDim .Work.A.RowUsed(.Work.NumRows.Total)
-			ReDim .Work.A.RowNM(.Work.NumRows.Total)
-			ReDim .Work.A.Row(.Work.NumRows.Total)
-			ReDim .Work.A.RowNY(.Work.NumRows.Total)
+			ReDim .Work.ArrayData.RowUsed(.Work.NumRows.Total)
+			ReDim .Work.ArrayData.RowNM(.Work.NumRows.Total)
+			ReDim .Work.ArrayData.Row(.Work.NumRows.Total)
+			ReDim .Work.ArrayData.RowNY(.Work.NumRows.Total)
 			Y = New Double(.Work.NumRows.Total) {}
 
 			.Work.NumRows.Filtered = 0
@@ -142,9 +142,9 @@ Partial Module ModelConfigLoader
 						ObsUsed.X = New Double(.Work.NumNXVars) {}
 
 						.Work.NumRows.Used = .Work.NumRows.Used + 1
-						.Work.A.RowUsed(TotalRow) = IRow
-						.Work.A.RowNM(.Work.NumRows.Used) = IRow
-						.Work.A.Row(.Work.NumRows.Used) = IRow
+						.Work.ArrayData.RowUsed(TotalRow) = IRow
+						.Work.ArrayData.RowNM(.Work.NumRows.Used) = IRow
+						.Work.ArrayData.Row(.Work.NumRows.Used) = IRow
 						If .Work.NumNXVars > 0 Then
 							For I_V = 1 To .Work.NumNXVars
 								XToken = CDbl(.Work.XObs(.Work.Mdl.Vars(I_V).Var.VarNo))
@@ -238,10 +238,10 @@ Partial Module ModelConfigLoader
 
 			'  reallocate row stuff
 			'-----------------------------------------------------------------------
-			ReDim Preserve .Work.A.RowUsed(TotalRow)
-			ReDim Preserve .Work.A.RowNM(.Work.NumRows.Used)
-			ReDim Preserve .Work.A.Row(.Work.NumRows.Used)
-			ReDim Preserve .Work.A.RowNY(.Work.NumRows.YMissing)
+			ReDim Preserve .Work.ArrayData.RowUsed(TotalRow)
+			ReDim Preserve .Work.ArrayData.RowNM(.Work.NumRows.Used)
+			ReDim Preserve .Work.ArrayData.Row(.Work.NumRows.Used)
+			ReDim Preserve .Work.ArrayData.RowNY(.Work.NumRows.YMissing)
 			' set up categorical variables
 			For I_C = 1 To .Work.NumCXVars
 				FacCol = I_C + .Work.NumNXVars      ' position of categorical variable in list of variables
@@ -270,7 +270,7 @@ Partial Module ModelConfigLoader
 			For I_V = 1 To .Work.NumRows.Used
 				' XObs holds only the last row loaded in the first pass, so each kept row is
 				' reloaded here.
-				IRow = .Work.A.RowNM(I_V)
+				IRow = .Work.ArrayData.RowNM(I_V)
 				Call ProcDataHelpers.LoadRowValuesOrBlank(IRow, .Work.NumVars, .Work.Vt, .Work.XObs, NumCol)
 				If .YVar.Var.VarNo > 0 Then
 					.YVar.Var.Row = IRow

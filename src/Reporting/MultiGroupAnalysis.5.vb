@@ -10,8 +10,8 @@ Partial Module MultiGroupAnalysis
 		Dim B1() As Integer, B2() As Integer
 		Dim J1 As Integer
 		Nb = Info.Boot.Nb
-		N1 = CInt(Info.X1.N)
-		N2 = CInt(Info.X2.N)
+		N1 = CInt(Info.FirstGroupStats.N)
+		N2 = CInt(Info.ComparisonStatistics.N)
 		' If either group is empty, nothing is resized or recomputed, and any earlier results in
 		' Info.Boot remain.
 		If (N1 <= 0 Or N2 <= 0) Then Exit Sub 'missing values
@@ -35,20 +35,20 @@ Partial Module MultiGroupAnalysis
 			End If
 		Next Info.Boot.J
 
-		Info.Boot.T2B.M1.Value = Info.X1.Mean
+		Info.Boot.T2B.M1.Value = Info.FirstGroupStats.Mean
 		' Min and Max are set to ±1.7E+308, so the clamping in the interval step has no effect on
 		' these limits.
 		Info.Boot.T2B.M1.Min = -1.7E+308
 		Info.Boot.T2B.M1.Max = Abs(-1.7E+308)
 		Call RegressionReport3.ComputeBootLimits(Nb, Info.Boot.NAlphas, Info.Boot.Percentiles, Info.Boot.CL_Type, Info.Boot.Alpha, Info.Boot.T2B.M1)
-		Info.Boot.T2B.M2.Value = Info.X2.Mean
+		Info.Boot.T2B.M2.Value = Info.ComparisonStatistics.Mean
 		Info.Boot.T2B.M2.Min = -1.7E+308
 		Info.Boot.T2B.M2.Max = Abs(-1.7E+308)
 		Call RegressionReport3.ComputeBootLimits(Nb, Info.Boot.NAlphas, Info.Boot.Percentiles, Info.Boot.CL_Type, Info.Boot.Alpha, Info.Boot.T2B.M2)
 
 		Info.Boot.T2B.Diff.Min = -1.7E+308
 		Info.Boot.T2B.Diff.Max = Abs(-1.7E+308)
-		Info.Boot.T2B.Diff.Value = Info.X1.Mean - Info.X2.Mean
+		Info.Boot.T2B.Diff.Value = Info.FirstGroupStats.Mean - Info.ComparisonStatistics.Mean
 		Call RegressionReport3.ComputeBootLimits(Nb, Info.Boot.NAlphas, Info.Boot.Percentiles, Info.Boot.CL_Type, Info.Boot.Alpha, Info.Boot.T2B.Diff)
 	End Sub
 
@@ -62,8 +62,8 @@ Partial Module MultiGroupAnalysis
 		Dim B1() As Integer, B2() As Integer
 		Dim J1 As Integer
 		Nb = Info.Boot.Nb
-		N1 = CInt(Info.X1.N)
-		N2 = CInt(Info.X2.N)
+		N1 = CInt(Info.FirstGroupStats.N)
+		N2 = CInt(Info.ComparisonStatistics.N)
 		If (N1 <= 0 Or N2 <= 0) Then Exit Sub 'missing values
 		ReDim Info.Boot.T2B.Diff.X(Nb)
 		ReDim Info.Boot.T2B.M1.X(Nb)
@@ -82,18 +82,18 @@ Partial Module MultiGroupAnalysis
 			End If
 		Next Info.Boot.J
 
-		Info.Boot.T2B.M1.Value = Info.X1.Mean
+		Info.Boot.T2B.M1.Value = Info.FirstGroupStats.Mean
 		Info.Boot.T2B.M1.Min = -1.7E+308
 		Info.Boot.T2B.M1.Max = Abs(-1.7E+308)
 		Call ComputeBootstrapIntervals(Nb, Info.Boot.NAlphas, Info.Boot.Percentiles, Info.Boot.CL_Type, Info.Boot.Alpha, Info.Boot.T2B.M1)
-		Info.Boot.T2B.M2.Value = Info.X2.Mean
+		Info.Boot.T2B.M2.Value = Info.ComparisonStatistics.Mean
 		Info.Boot.T2B.M2.Min = -1.7E+308
 		Info.Boot.T2B.M2.Max = Abs(-1.7E+308)
 		Call ComputeBootstrapIntervals(Nb, Info.Boot.NAlphas, Info.Boot.Percentiles, Info.Boot.CL_Type, Info.Boot.Alpha, Info.Boot.T2B.M2)
 
 		Info.Boot.T2B.Diff.Min = -1.7E+308
 		Info.Boot.T2B.Diff.Max = Abs(-1.7E+308)
-		Info.Boot.T2B.Diff.Value = Info.X1.Mean - Info.X2.Mean
+		Info.Boot.T2B.Diff.Value = Info.FirstGroupStats.Mean - Info.ComparisonStatistics.Mean
 		Call ComputeBootstrapIntervals(Nb, Info.Boot.NAlphas, Info.Boot.Percentiles, Info.Boot.CL_Type, Info.Boot.Alpha, Info.Boot.T2B.Diff)
 	End Sub
 

@@ -15,7 +15,7 @@ Partial Module MultiGroupAnalysis
 
         Do Until K > count
 
-            X2 = X2 + alphaData.GroupValues1(indices(K))
+            X2 = X2 + alphaData.Data(indices(K))
 
             K = K + 1
 
@@ -33,7 +33,7 @@ Partial Module MultiGroupAnalysis
 
         j = alphaData.Boot.Nb
 
-        N = alphaData.Summary.N
+        N = alphaData.FirstGroupStats.N
 
         If N <= 0 Then Exit Sub
 
@@ -68,7 +68,7 @@ Partial Module MultiGroupAnalysis
         alphaData.Boot.T2B.Diff.Min = -1.7E+308
         alphaData.Boot.T2B.Diff.Max = System.Math.Abs(-1.7E+308)
         ' The point estimate is the full-sample mean, not a bootstrap average.
-        alphaData.Boot.T2B.Diff.Value = alphaData.Summary.Mean
+        alphaData.Boot.T2B.Diff.Value = alphaData.FirstGroupStats.Mean
         RegressionReport3.ComputeBootLimits(j, alphaData.Boot.NAlphas, alphaData.Boot.Percentiles, alphaData.Boot.CL_Type, alphaData.Boot.Alpha, alphaData.Boot.T2B.Diff)
 
     End Sub
@@ -81,7 +81,7 @@ Partial Module MultiGroupAnalysis
 
         j = alphaData.Boot.Nb
 
-        N = alphaData.Summary.N
+        N = alphaData.FirstGroupStats.N
 
         If N <= 0 Then Exit Sub
 
@@ -110,7 +110,7 @@ Partial Module MultiGroupAnalysis
 
         alphaData.Boot.T2B.Diff.Min = -1.7E+308
         alphaData.Boot.T2B.Diff.Max = System.Math.Abs(-1.7E+308)
-        alphaData.Boot.T2B.Diff.Value = alphaData.Summary.Mean
+        alphaData.Boot.T2B.Diff.Value = alphaData.FirstGroupStats.Mean
         ' This differs from RunBootstrap only in the routine that turns the replicates into
         ' limits.
         ComputeBootstrapIntervals(j, alphaData.Boot.NAlphas, alphaData.Boot.Percentiles, alphaData.Boot.CL_Type, alphaData.Boot.Alpha, alphaData.Boot.T2B.Diff)
@@ -132,7 +132,7 @@ Partial Module MultiGroupAnalysis
         K = 1
         Do Until K > count1
 
-            x2 = x2 + alphaData.GroupValues1(indices1(K))
+            x2 = x2 + alphaData.Data(indices1(K))
 
             K = K + 1
         Loop
@@ -144,7 +144,7 @@ Partial Module MultiGroupAnalysis
         K = 1
         Do Until K > count2
 
-            y2 = y2 + alphaData.GroupValues2(indices2(K))
+            y2 = y2 + alphaData.Data2(indices2(K))
 
             K = K + 1
         Loop

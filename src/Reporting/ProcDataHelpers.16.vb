@@ -78,7 +78,7 @@ Partial Module ProcDataHelpers
 			For i = 1 To GroupSys.Bp.MaxBreaks
 				GroupSys.Break(i).Varin = GroupSys.inGroupByColumns(i)
 			Next i
-			CellClassifier.FindBreaks(GroupSys.Bp, GroupSys.Break, GroupSys.BreakValues, False, False, 0, Frm > 0)
+			CellClassifier.MLBreaks(GroupSys.Bp, GroupSys.Break, GroupSys.BreakValues, False, False, 0, Frm > 0)
 			If GroupSys.Bp.NumBreaks > 0 Then
 				GroupSys.Active = GroupSys.Bp.NumBreaks
 				GroupSys.GroupIndex = 1

@@ -132,11 +132,11 @@ Partial Friend NotInheritable Class ReportBuilder4
         errorCode = 0
         ShapiroWilk.Compute(_differenceStats.N, _differences, _coefficientX, _coefficientY, errorCode)
 
-        If _alphaResults(0).Options.Active <> 0 Then
+        If _alphaResults(0).Boot.Active <> 0 Then
             _alphaResults(0).FirstGroupStats = _differenceStats
-            ReDim _alphaResults(0).Values(CInt(_groupA.N))
+            ReDim _alphaResults(0).Data(CInt(_groupA.N))
             For _loopIndex = 1 To CInt(_groupA.N)
-                _alphaResults(0).Values(_loopIndex) = _differences(_loopIndex)
+                _alphaResults(0).Data(_loopIndex) = _differences(_loopIndex)
             Next _loopIndex
             MultiGroupAnalysis.RunBootstrapAlternate(_alphaResults(0), _reportForm)
         End If

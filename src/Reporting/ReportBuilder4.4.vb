@@ -116,7 +116,7 @@ Namespace Reporting
 
             ' This call sits between the two-sample section and the descriptive section, which
             ' fixes where its table appears in the report.
-            If _alphaResults(0).Settings.Active <> 0 Then
+            If _alphaResults(0).Boot.Active <> 0 Then
                 Call WriteAlphaTable()
             End If
 

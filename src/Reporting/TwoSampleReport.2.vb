@@ -101,7 +101,7 @@ Partial Friend NotInheritable Class TwoSampleReport
                 Factors(CurrentVarIndex).Varin = SpecParser.ParseSingleIndex(0, "")
             Next CurrentVarIndex
         End If
-        CellClassifier.Breaks(BreakParams, Factors, DataGrid, False, False, 0, True)
+        CellClassifier.MLBreaks(BreakParams, Factors, DataGrid, False, False, 0, True)
         GlobalSettings.CurrentSheetFormat.ExtraRows = 100
         ChartHelpers.PollForCancel()
         ' With no break variable, the variables themselves are compared in pairs, so at least two

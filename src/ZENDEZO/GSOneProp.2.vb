@@ -476,7 +476,7 @@ Partial Public NotInheritable Class GSOneProp
 					DecimalPlaces = 0
 				End If
 
-				CellClassifier.GridControl(PanelFontName, PanelFormat, SecondaryBreakParameter, SecondaryFactors, SecondaryFactorTable, False, False, 0)
+				CellClassifier.MLBreaks(PanelFontName, PanelFormat, SecondaryBreakParameter, SecondaryFactors, SecondaryFactorTable, False, False, 0)
 				SecondaryFactorTable(1, 1) = PanelFontName
 				SecondaryFactorTable(1, 2) = PanelFormat
 				GlobalSettings.CurrentSheetFormat.ExtraRows = 100

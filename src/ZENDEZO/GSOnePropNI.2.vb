@@ -569,7 +569,7 @@ Namespace ZENDEZO
 					ColumnIndex = 0
 				End If
 
-				CellClassifier.SetBreakLabels(Heading, Subheading, SecondBreakParameters, SecondFactors, SecondGridData, False, False, 0)
+				CellClassifier.MLBreaks(Heading, Subheading, SecondBreakParameters, SecondFactors, SecondGridData, False, False, 0)
 				SecondGridData(1, 1) = Heading
 				SecondGridData(1, 2) = Subheading
 				GlobalSettings.CurrentSheetFormat.ExtraRows = 100

@@ -483,7 +483,7 @@ Partial Public NotInheritable Class GSOnePropSM
             Else
                 SymbolCount = 0
             End If
-            Reporting.CellClassifier.BuildFactorLabels(CaptionText, DescriptionText, BreakParameterList, FactorList, OutputGrid, False, False, 0)
+            Reporting.CellClassifier.MLBreaks(CaptionText, DescriptionText, BreakParameterList, FactorList, OutputGrid, False, False, 0)
             OutputGrid(1, 1) = CaptionText
             OutputGrid(1, 2) = DescriptionText
             Reporting.GlobalSettings.CurrentSheetFormat.ExtraRows = 100

@@ -586,7 +586,7 @@ Partial Public NotInheritable Class GSOneSurv
                 GoTo L4
             End If
 
-            CellClassifier.LoadBreakLevels(_outputPath, _backupPath, _secondBreakParameter, _secondFactorItems, _secondDataGrid, False, False, 0)
+            CellClassifier.MLBreaks(_outputPath, _backupPath, _secondBreakParameter, _secondFactorItems, _secondDataGrid, False, False, 0)
             ' At least 2 break levels are kept, whatever LoadBreakLevels returned.
             If _secondBreakParameter.NumBreaks < 2 Then
                 _secondBreakParameter.NumBreaks = 2

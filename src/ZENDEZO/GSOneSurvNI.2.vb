@@ -350,7 +350,7 @@ Partial Public NotInheritable Class GSOneSurvNI
                 _secondFactors(_iterationLimit).Varin = SpecParser.ParseSingleIndex(0, _rowFactors(_iterationLimit).Var.VarNo.ToString())
             Next
             If _repeatCount <= 0 Then _fontFamily = StringTable.ReadString(1131257) : GoTo ErrorHandler
-            Call CellClassifier.GetIndexesList(_marginText, _pageTitle, _secondBreakParameter, _secondFactors, _secondGridCells, False, False, 0)
+            Call CellClassifier.MLBreaks(_marginText, _pageTitle, _secondBreakParameter, _secondFactors, _secondGridCells, False, False, 0)
             If _secondBreakParameter.NumBreaks < 2 Then _secondBreakParameter.NumBreaks = 2        ' Must be at least 2
             _secondGridCells(1, 1) = _marginText : _secondGridCells(1, 2) = _pageTitle
             GlobalSettings.CurrentSheetFormat.ExtraRows = 100 : Call ChartHelpers.PollForCancel()

@@ -613,7 +613,7 @@ Partial Public NotInheritable Class GSOneSurvSM
                     GoTo ShowErr
                 End If
 
-                CellClassifier.BuildBreaks(_minLabel, _maxLabel, _secondBreakParameter, _secondFactorList, _secondCellGrid, False, False, 0)
+                CellClassifier.MLBreaks(_minLabel, _maxLabel, _secondBreakParameter, _secondFactorList, _secondCellGrid, False, False, 0)
                 ' At least two breaks are kept, and row 1 of the grid holds the min and max
                 ' labels.
                 If _secondBreakParameter.NumBreaks < 2 Then

@@ -459,7 +459,7 @@ Partial Public NotInheritable Class GSTwoMeans
             For IntSetting67 = 1 To _breakParms.MaxBreaks
                 FactorsPrimary(IntSetting67).Varin = SpecParser.ParseSingleIndex(0, FactorsSecondary(IntSetting67).Var.VarNo.ToString())
             Next
-            CellClassifier.CreateFactors(InputFilePath, OutputFilePath, _breakParms, FactorsPrimary, ResultGrid, False, False, 0)
+            CellClassifier.MLBreaks(InputFilePath, OutputFilePath, _breakParms, FactorsPrimary, ResultGrid, False, False, 0)
             ResultGrid(1, 1) = InputFilePath
             ResultGrid(1, 2) = OutputFilePath
             GlobalSettings.CurrentSheetFormat.ExtraRows = 100

@@ -656,7 +656,7 @@ Namespace ZENDEZO
                     _factorsList(_majorVersion).Varin = Reporting.SpecParser.ParseSingleIndex(0, _secondaryFactors(_majorVersion).Var.VarNo.ToString())
                 Next
 
-                Call Reporting.CellClassifier.SetupFactorTable(_colorName, _fontName, _breakParams, _factorsList, _gridValues, False, False, 0)
+                Call Reporting.CellClassifier.MLBreaks(_colorName, _fontName, _breakParams, _factorsList, _gridValues, False, False, 0)
                 ' These two cells overwrite what SetupFactorTable put there. The array was created
                 ' as (1, 1) above, so column 2 exists only if SetupFactorTable resized it.
                 _gridValues(1, 1) = _colorName

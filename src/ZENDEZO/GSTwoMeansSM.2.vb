@@ -518,7 +518,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
             For _countA = 1 To _breakParms.MaxBreaks
                 _factorsPrimary(_countA).Varin = SpecParser.ParseSingleIndex(0, _factorsSecondary(_countA).Var.VarNo.ToString())
             Next
-            CellClassifier.BuildBreakGrid(_xLabel, _yLabel, _breakParms, _factorsPrimary, _resultGrid, False, False, 0)
+            CellClassifier.MLBreaks(_xLabel, _yLabel, _breakParms, _factorsPrimary, _resultGrid, False, False, 0)
             ' Row 1 of the grid is overwritten with the two axis labels after the grid is built.
             ' Column 2 is written, so the grid must be wider than the (1, 1) bound set at the top
             ' by the time this line runs.

@@ -534,7 +534,7 @@ Partial Public NotInheritable Class GSTwoMeansT
                 _factors(_factorIndex).Varin = SpecParser.ParseSingleIndex(0, _factorLevels(_factorIndex).Var.VarNo.ToString())
             Next
 
-            CellClassifier.ReadBreakFactors(_dataSetName, _variableName, BreakParams, _factors, _cellValues, False, False, 0)
+            CellClassifier.MLBreaks(_dataSetName, _variableName, BreakParams, _factors, _cellValues, False, False, 0)
             _cellValues(1, 1) = _dataSetName
             _cellValues(1, 2) = _variableName
 

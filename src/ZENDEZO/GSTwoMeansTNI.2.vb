@@ -478,7 +478,7 @@ Namespace ZENDEZO
 						_factors(_factorIndex).Varin = SpecParser.ParseSingleIndex(0, GroupFactors(_factorIndex).Var.VarNo.ToString())
 					Next
 
-					CellClassifier.SetupBreaks(FirstGroupName, SecondGroupName, _breakParams, _factors, _dataTable, False, False, 0)
+					CellClassifier.MLBreaks(FirstGroupName, SecondGroupName, _breakParams, _factors, _dataTable, False, False, 0)
 					' _dataTable was sized (1, 1) at the top. Writing column 2 requires
 					' SetupBreaks to have enlarged it first.
 					_dataTable(1, 1) = FirstGroupName

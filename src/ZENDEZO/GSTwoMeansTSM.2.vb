@@ -439,7 +439,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
          For _factorIndex = 1 To _breakParms.MaxBreaks
             _factors(_factorIndex).Varin = SpecParser.ParseSingleIndex(0, _secondaryFactorTypes(_factorIndex).Var.VarNo.ToString())
          Next
-         CellClassifier.BuildFactorLabels(_primaryFactorName, _secondaryFactorName, _breakParms, _factors, _factorTable, False, False, 0)
+         CellClassifier.MLBreaks(_primaryFactorName, _secondaryFactorName, _breakParms, _factors, _factorTable, False, False, 0)
          _factorTable(1, 1) = _primaryFactorName
          _factorTable(1, 2) = _secondaryFactorName
          GlobalSettings.CurrentSheetFormat.ExtraRows = 100

@@ -500,7 +500,7 @@ Partial Public NotInheritable Class GSTwoPoissons
             Else
                 LineCount = 0
             End If
-            CellClassifier.BuildBreakLabels(Title, Subject, _breakParms, Factors, ResultGrid, False, False, 0)
+            CellClassifier.MLBreaks(Title, Subject, _breakParms, Factors, ResultGrid, False, False, 0)
             ' Title and subject overwrite the top-left cells after the break labels are built.
             ResultGrid(1, 1) = Title
             ResultGrid(1, 2) = Subject

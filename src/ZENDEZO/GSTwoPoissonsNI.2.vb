@@ -535,7 +535,7 @@ Namespace ZENDEZO
                     TypeCode = 0
                 End If
 
-                CellClassifier.BuildCellLabels(ProjectName, Description, BreakParms, Factors, CellGrid, False, False, 0)
+                CellClassifier.MLBreaks(ProjectName, Description, BreakParms, Factors, CellGrid, False, False, 0)
                 CellGrid(1, 1) = ProjectName
                 CellGrid(1, 2) = Description
                 GlobalSettings.CurrentSheetFormat.ExtraRows = 100

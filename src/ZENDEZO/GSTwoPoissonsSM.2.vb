@@ -508,7 +508,7 @@ Partial Public NotInheritable Class GSTwoPoissonsSM
             Else
                 _statusCode = 0
             End If
-            CellClassifier.CreateValuesDesign(_inputLabel, _outputLabel, _breakParms, _factorList, _resultGrid, False, False, 0)
+            CellClassifier.MLBreaks(_inputLabel, _outputLabel, _breakParms, _factorList, _resultGrid, False, False, 0)
             ' The grid's first two header cells are set after CreateValuesDesign, so these labels
             ' replace whatever that call put there.
             _resultGrid(1, 1) = _inputLabel

@@ -538,12 +538,12 @@ Namespace ZENDEZO
                     _lineWidth = 0
                 End If
 
-                Call CellClassifier.BuildFactorLabels(_xTitleFormat, _yTitleFormat, _breakParms, _factors, _dataGrid, False, False, 0)
+                Call CellClassifier.MLBreaks(_xTitleFormat, _yTitleFormat, _breakParms, _factors, _dataGrid, False, False, 0)
                 ' Writing column 2 needs _dataGrid to have at least two columns here, while the
                 ' ReDim at the top gives only (1,1). The same applies to _secondDataGrid.
                 _dataGrid(1, 1) = _xTitleFormat
                 _dataGrid(1, 2) = _yTitleFormat
-                Call CellClassifier.BuildFactorLabels(_lineStyle, _fillStyle, _secondBreakParameter, _secondFactors, _secondDataGrid, False, False, 0)
+                Call CellClassifier.MLBreaks(_lineStyle, _fillStyle, _secondBreakParameter, _secondFactors, _secondDataGrid, False, False, 0)
                 _secondDataGrid(1, 1) = _lineStyle
                 _secondDataGrid(1, 2) = _fillStyle
 

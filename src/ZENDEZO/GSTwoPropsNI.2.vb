@@ -543,11 +543,11 @@ Namespace ZENDEZO
 
                 ' Writing Grid(1, 2) needs Grid to be larger than the (1, 1) size set at the top,
                 ' so the labels call must leave it at least that large.
-                CellClassifier.BuildBreakLabels(ProjectTitle, ProjectNote, _breakParams, Factors, Grid, False, False, 0)
+                CellClassifier.MLBreaks(ProjectTitle, ProjectNote, _breakParams, Factors, Grid, False, False, 0)
                 Grid(1, 1) = ProjectTitle
                 Grid(1, 2) = ProjectNote
 
-                CellClassifier.BuildBreakLabels(Tooltip, Hint, SecondBreakParams, SecondFactors, SecondGrid, False, False, 0)
+                CellClassifier.MLBreaks(Tooltip, Hint, SecondBreakParams, SecondFactors, SecondGrid, False, False, 0)
                 SecondGrid(1, 1) = Tooltip
                 SecondGrid(1, 2) = Hint
 

@@ -521,10 +521,10 @@ Namespace ZENDEZO
 
                 ' After each table is built, its first-row cells are overwritten with the labels,
                 ' so those cells show the labels whatever BuildFieldTable put there.
-                CellClassifier.BuildFieldTable(ReferenceLabel, SecondaryLabel, _breakParams, Factors, ResultGrid, False, False, 0)
+                CellClassifier.MLBreaks(ReferenceLabel, SecondaryLabel, _breakParams, Factors, ResultGrid, False, False, 0)
                 ResultGrid(1, 1) = ReferenceLabel
                 ResultGrid(1, 2) = SecondaryLabel
-                CellClassifier.BuildFieldTable(VersionLabel, ProjectCode, PendingBreakParameters, PendingFactors, PendingResultGrid, False, False, 0)
+                CellClassifier.MLBreaks(VersionLabel, ProjectCode, PendingBreakParameters, PendingFactors, PendingResultGrid, False, False, 0)
                 PendingResultGrid(1, 1) = VersionLabel
                 PendingResultGrid(1, 2) = ProjectCode
 

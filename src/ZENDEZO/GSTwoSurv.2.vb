@@ -648,7 +648,7 @@ Partial Public NotInheritable Class GSTwoSurv
                 GoTo ErrorMessage
             End If
 
-            CellClassifier.ClassifyGroups(ResponseName, TreatmentName, BreakParams, _factors, _factorCodes, False, False, 0)
+            CellClassifier.MLBreaks(ResponseName, TreatmentName, BreakParams, _factors, _factorCodes, False, False, 0)
             ' Names are written into the codes after classification, so these two entries hold the
             ' names whatever ClassifyGroups put there.
             _factorCodes(1, 1) = ResponseName
@@ -660,7 +660,7 @@ Partial Public NotInheritable Class GSTwoSurv
                 GoTo ErrorMessage
             End If
 
-            CellClassifier.ClassifyGroups(ZName, Prefix, _breakParmsB, _factorsB, _factorCodesB, False, False, 0)
+            CellClassifier.MLBreaks(ZName, Prefix, _breakParmsB, _factorsB, _factorCodesB, False, False, 0)
             If _breakParmsB.NumBreaks < 2 Then
                 _breakParmsB.NumBreaks = 2
             End If

@@ -602,7 +602,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
                 GoTo L4
             End If
 
-            CellClassifier.BuildBreakLabels(_tableTitle, _tableSubtitle, _breakParms, _factors, _gridValues, False, False, 0)
+            CellClassifier.MLBreaks(_tableTitle, _tableSubtitle, _breakParms, _factors, _gridValues, False, False, 0)
             _gridValues(1, 1) = _tableTitle
             _gridValues(1, 2) = _tableSubtitle
             ' At least two groups are required. The alternate break count is instead raised to 2
@@ -612,7 +612,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
                 GoTo L4
             End If
 
-            CellClassifier.BuildBreakLabels(_indicationText, _studyPeriodText, _altBreakParameters, _altFactors, _gridDisplay, False, False, 0)
+            CellClassifier.MLBreaks(_indicationText, _studyPeriodText, _altBreakParameters, _altFactors, _gridDisplay, False, False, 0)
             If _altBreakParameters.NumBreaks < 2 Then
                 _altBreakParameters.NumBreaks = 2
             End If

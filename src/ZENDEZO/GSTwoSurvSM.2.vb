@@ -686,7 +686,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
             GoTo ExitWithErrorJ0
          End If
 
-         CellClassifier.LoadBreaks(_methodName, _sourceName, _breakParams, _factorsA, _gridCells, False, False, 0)
+         CellClassifier.MLBreaks(_methodName, _sourceName, _breakParams, _factorsA, _gridCells, False, False, 0)
 
          _gridCells(1, 1) = _methodName
          _gridCells(1, 2) = _sourceName
@@ -697,7 +697,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
             GoTo ExitWithErrorJ0
          End If
 
-         CellClassifier.LoadBreaks(_rulerLabel, _sectionLabel, _breakParmAlt, _factorsB, _gridValues, False, False, 0)
+         CellClassifier.MLBreaks(_rulerLabel, _sectionLabel, _breakParmAlt, _factorsB, _gridValues, False, False, 0)
 
          ' The alternate breaks are raised to a minimum of 2 instead of aborting.
          If _breakParmAlt.NumBreaks < 2 Then

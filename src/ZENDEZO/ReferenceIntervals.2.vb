@@ -217,7 +217,7 @@ Partial Public NotInheritable Class ReferenceIntervals
 
         BreakParms.MaxBreaks = 5
         Factors(1).Varin = SpecParser.ParseSingleIndex(0, PanelObjects(2).V(0))
-        Call CellClassifier.GetVariableList(BreakParms, Factors, ExtraCells, False, False, 0, True)
+        Call CellClassifier.MLBreaks(BreakParms, Factors, ExtraCells, False, False, 0, True)
 
         ModeCount = 0
         ' Without break variables the grid has a single column, and ColumnIndex stays 1. Otherwise

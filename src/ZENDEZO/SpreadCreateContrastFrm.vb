@@ -201,7 +201,7 @@ Public NotInheritable Class SpreadCreateContrastFrm
             Next
             ' FindBreaks fills Cells with the level values of each column. Offset takes NumBreaks
             ' and is used below as the level count.
-            CellClassifier.FindBreaks(breakParms, factorList, settings.Cells, True, True, settings.Priority, True)
+            CellClassifier.MLBreaks(breakParms, factorList, settings.Cells, True, True, settings.Priority, True)
             ReDim Preserve settings.Cells(settings.LastRow, breakParms.NumBreaks)
             settings.Offset = breakParms.NumBreaks
 

@@ -99,7 +99,7 @@ Partial Public NotInheritable Class SpreadUnStackDataFrm
                         X(K).Varin = Params.GroupIndexes(K)
                     Next K
 
-                    CellClassifier.BuildBreaks(Parm, X, Params.Cells, True, True, Params.Priority, True)
+                    CellClassifier.MLBreaks(Parm, X, Params.Cells, True, True, Params.Priority, True)
 
                     ' ReDim Preserve can only change the last dimension, so the first dimension of
                     ' Params.Cells must already be GroupCount when BuildBreaks returns, or this

@@ -170,7 +170,7 @@ Partial Public NotInheritable Class StemLeafClass
             End With
         Next J
 
-        Call CellClassifier.SetupFactorTableName(VariableSet, factorsNull, labelsNull, False, False, 0, True)
+        Call CellClassifier.MLBreaks(VariableSet, factorsNull, labelsNull, False, False, 0, True)
 
         If VariableSet.NumVars = 0 Then
             For J = 1 To NumFactors
