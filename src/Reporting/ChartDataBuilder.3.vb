@@ -305,7 +305,7 @@ Namespace Reporting
                                 ' Per-point sigma for a proportion, which varies with each
                                 ' subgroup size: 0.1706 / sqrt(50) ≈ 0.0241.
                                 _leftBound = _correlation / (Math.Sqrt(_meanValue))
-                                Call LimitCalculator.LimitUpLowWrap(_rightBound, _leftBound, _seriesCount, _historyLength, _xbarParameters, _xbarTypes, _intercept, _slope)
+                                Call LimitCalculator.UpdateChartLimits(_rightBound, _leftBound, _seriesCount, _historyLength, _xbarParameters, _xbarTypes, _intercept, _slope)
                                 _xbarTypes(_seriesCount).Rprilimits.Upper = _xbarParameters.UpperSpec
                                 _xbarTypes(_seriesCount).Rprilimits.Lower = _xbarParameters.LowerSpec
                             Case 1
@@ -315,13 +315,13 @@ Namespace Reporting
                                 _rightBound = _rightBound * _meanValue
                                 _xbarTypes(_seriesCount).SSTotal = _xbarTypes(_seriesCount).Ewmaxbar
                                 _leftBound = _correlation * (Math.Sqrt(_meanValue))
-                                Call LimitCalculator.LimitUpLowWrap(_rightBound, _leftBound, _seriesCount, _historyLength, _xbarParameters, _xbarTypes, _intercept, _slope)
+                                Call LimitCalculator.UpdateChartLimits(_rightBound, _leftBound, _seriesCount, _historyLength, _xbarParameters, _xbarTypes, _intercept, _slope)
                                 _xbarTypes(_seriesCount).Rprilimits.Upper = _xbarParameters.UpperSpec * _meanValue
                                 _xbarTypes(_seriesCount).Rprilimits.Lower = _xbarParameters.LowerSpec * _meanValue
                             Case 2
                                 _xbarTypes(_seriesCount).SSTotal = _xbarTypes(_seriesCount).Ewmaxbar
                                 _leftBound = _correlation
-                                Call LimitCalculator.LimitUpLowWrap(_rightBound, _leftBound, _seriesCount, _historyLength, _xbarParameters, _xbarTypes, _intercept, _slope)
+                                Call LimitCalculator.UpdateChartLimits(_rightBound, _leftBound, _seriesCount, _historyLength, _xbarParameters, _xbarTypes, _intercept, _slope)
                                 _xbarTypes(_seriesCount).Rprilimits.Upper = _xbarParameters.UpperSpec
                                 _xbarTypes(_seriesCount).Rprilimits.Lower = _xbarParameters.LowerSpec
                             Case 3
@@ -329,7 +329,7 @@ Namespace Reporting
                                 ' sqrt(u)/sqrt(n).
                                 _xbarTypes(_seriesCount).SSTotal = (_xbarTypes(_seriesCount).Ewmaxbar / _xbarTypes(_seriesCount).Range)
                                 _leftBound = _correlation / (Math.Sqrt(_meanValue))
-                                Call LimitCalculator.LimitUpLowWrap(_rightBound, _leftBound, _seriesCount, _historyLength, _xbarParameters, _xbarTypes, _intercept, _slope)
+                                Call LimitCalculator.UpdateChartLimits(_rightBound, _leftBound, _seriesCount, _historyLength, _xbarParameters, _xbarTypes, _intercept, _slope)
                                 _xbarTypes(_seriesCount).Rprilimits.Upper = _xbarParameters.UpperSpec
                                 _xbarTypes(_seriesCount).Rprilimits.Lower = _xbarParameters.LowerSpec
                         End Select

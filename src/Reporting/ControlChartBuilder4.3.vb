@@ -201,25 +201,25 @@ Namespace Reporting
                                 ' Per-point sigma is sqrt(p(1-p)/n). Example: 0.171/sqrt(50) ≈
                                 ' 0.024.
                                 _lowerLimit = _controlLimit / Math.Sqrt(_dataMin)
-                                LimitCalculator.XBarSdProg(_upperLimit, _lowerLimit, _obsIndex, _precision, _chartParams, _xbarRows, _sigmaValue, _meanValue)
+                                LimitCalculator.UpdateChartLimits(_upperLimit, _lowerLimit, _obsIndex, _precision, _chartParams, _xbarRows, _sigmaValue, _meanValue)
                                 _xbarRows(_obsIndex).Rprilimits.Upper = _chartParams.UpperSpec : _xbarRows(_obsIndex).Rprilimits.Lower = _chartParams.LowerSpec
                             Case 1
                                 ' Type 1 plots raw counts, so the centre, the sigma and the spec
                                 ' limits are all scaled by the sample size.
                                 _upperLimit = _upperLimit * _dataMin : _xbarRows(_obsIndex).SSTotal = _xbarRows(_obsIndex).Ewmaxbar
                                 _lowerLimit = _controlLimit * Math.Sqrt(_dataMin)
-                                LimitCalculator.XBarSdProg(_upperLimit, _lowerLimit, _obsIndex, _precision, _chartParams, _xbarRows, _sigmaValue, _meanValue)
+                                LimitCalculator.UpdateChartLimits(_upperLimit, _lowerLimit, _obsIndex, _precision, _chartParams, _xbarRows, _sigmaValue, _meanValue)
                                 _xbarRows(_obsIndex).Rprilimits.Upper = _chartParams.UpperSpec * _dataMin : _xbarRows(_obsIndex).Rprilimits.Lower = _chartParams.LowerSpec * _dataMin
                             Case 2
                                 _xbarRows(_obsIndex).SSTotal = _xbarRows(_obsIndex).Ewmaxbar
                                 _lowerLimit = _controlLimit
-                                LimitCalculator.XBarSdProg(_upperLimit, _lowerLimit, _obsIndex, _precision, _chartParams, _xbarRows, _sigmaValue, _meanValue)
+                                LimitCalculator.UpdateChartLimits(_upperLimit, _lowerLimit, _obsIndex, _precision, _chartParams, _xbarRows, _sigmaValue, _meanValue)
                                 _xbarRows(_obsIndex).Rprilimits.Upper = _chartParams.UpperSpec : _xbarRows(_obsIndex).Rprilimits.Lower = _chartParams.LowerSpec
                             Case 3
                                 ' Type 3 plots count per unit size, with sigma sqrt(u/n).
                                 _xbarRows(_obsIndex).SSTotal = _xbarRows(_obsIndex).Ewmaxbar / _xbarRows(_obsIndex).Range
                                 _lowerLimit = _controlLimit / Math.Sqrt(_dataMin)
-                                LimitCalculator.XBarSdProg(_upperLimit, _lowerLimit, _obsIndex, _precision, _chartParams, _xbarRows, _sigmaValue, _meanValue)
+                                LimitCalculator.UpdateChartLimits(_upperLimit, _lowerLimit, _obsIndex, _precision, _chartParams, _xbarRows, _sigmaValue, _meanValue)
                                 _xbarRows(_obsIndex).Rprilimits.Upper = _chartParams.UpperSpec : _xbarRows(_obsIndex).Rprilimits.Lower = _chartParams.LowerSpec
                         End Select
                     End If

@@ -342,7 +342,7 @@ Partial Module FilterEvaluator
 
         If CheckGroups Then
             If AppHost.Forms.GetActiveForm()._groupBy.SetupComplete Then
-                Return ProcDataHelpers.IsRowIncluded(Row)
+                Return CellClassifier.IsRowIncluded(Row)
             Else
                 Return True
             End If

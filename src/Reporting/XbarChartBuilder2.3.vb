@@ -246,7 +246,7 @@ Namespace Reporting
                             Case 0
                                 _subgroupData(_decimalPlaces).SSTotal = _subgroupData(_decimalPlaces).xbar
                                 _rangeStart = _baselineValue / Math.Sqrt(_leftMargin)
-                                LimitCalculator.ComputeLimits(_rangeEnd, _rangeStart, _decimalPlaces, _selectedRow, _chartParams, _subgroupData, _gridSpacing, _tickSpacing)
+                                LimitCalculator.UpdateChartLimits(_rangeEnd, _rangeStart, _decimalPlaces, _selectedRow, _chartParams, _subgroupData, _gridSpacing, _tickSpacing)
                                 _subgroupData(_decimalPlaces).Rprilimits.Upper = _chartParams.UpperSpec
                                 _subgroupData(_decimalPlaces).Rprilimits.Lower = _chartParams.LowerSpec
                             Case 1
@@ -255,13 +255,13 @@ Namespace Reporting
                                 _rangeEnd *= _leftMargin
                                 _subgroupData(_decimalPlaces).SSTotal = _subgroupData(_decimalPlaces).Ewmaxbar
                                 _rangeStart = _baselineValue * Math.Sqrt(_leftMargin)
-                                LimitCalculator.ComputeLimits(_rangeEnd, _rangeStart, _decimalPlaces, _selectedRow, _chartParams, _subgroupData, _gridSpacing, _tickSpacing)
+                                LimitCalculator.UpdateChartLimits(_rangeEnd, _rangeStart, _decimalPlaces, _selectedRow, _chartParams, _subgroupData, _gridSpacing, _tickSpacing)
                                 _subgroupData(_decimalPlaces).Rprilimits.Upper = _chartParams.UpperSpec * _leftMargin
                                 _subgroupData(_decimalPlaces).Rprilimits.Lower = _chartParams.LowerSpec * _leftMargin
                             Case 2
                                 _subgroupData(_decimalPlaces).SSTotal = _subgroupData(_decimalPlaces).Ewmaxbar
                                 _rangeStart = _baselineValue
-                                LimitCalculator.ComputeLimits(_rangeEnd, _rangeStart, _decimalPlaces, _selectedRow, _chartParams, _subgroupData, _gridSpacing, _tickSpacing)
+                                LimitCalculator.UpdateChartLimits(_rangeEnd, _rangeStart, _decimalPlaces, _selectedRow, _chartParams, _subgroupData, _gridSpacing, _tickSpacing)
                                 _subgroupData(_decimalPlaces).Rprilimits.Upper = _chartParams.UpperSpec
                                 _subgroupData(_decimalPlaces).Rprilimits.Lower = _chartParams.LowerSpec
                             Case 3
@@ -269,7 +269,7 @@ Namespace Reporting
                                 ' type 0.
                                 _subgroupData(_decimalPlaces).SSTotal = _subgroupData(_decimalPlaces).Ewmaxbar / _subgroupData(_decimalPlaces).Range
                                 _rangeStart = _baselineValue / Math.Sqrt(_leftMargin)
-                                LimitCalculator.ComputeLimits(_rangeEnd, _rangeStart, _decimalPlaces, _selectedRow, _chartParams, _subgroupData, _gridSpacing, _tickSpacing)
+                                LimitCalculator.UpdateChartLimits(_rangeEnd, _rangeStart, _decimalPlaces, _selectedRow, _chartParams, _subgroupData, _gridSpacing, _tickSpacing)
                                 _subgroupData(_decimalPlaces).Rprilimits.Upper = _chartParams.UpperSpec
                                 _subgroupData(_decimalPlaces).Rprilimits.Lower = _chartParams.LowerSpec
                         End Select

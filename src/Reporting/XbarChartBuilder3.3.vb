@@ -237,7 +237,7 @@ Namespace Reporting
                             ' The spread shrinks with sample size. For example, 0.196 / Sqrt(100)
                             ' = 0.0196.
                             _tickSpacing = _scaleMin / Sqrt(_pointRadius)
-                            Call LimitCalculator.AdjustCalcLimits(_tickOffset, _tickSpacing, _lineStyle, _reportPage, _parms, _points, _barSpacing, _barWidth)
+                            Call LimitCalculator.UpdateChartLimits(_tickOffset, _tickSpacing, _lineStyle, _reportPage, _parms, _points, _barSpacing, _barWidth)
                             _points(_lineStyle).Rprilimits.Upper = _parms.UpperSpec
                             _points(_lineStyle).Rprilimits.Lower = _parms.LowerSpec
                         Case 1
@@ -246,19 +246,19 @@ Namespace Reporting
                             _tickOffset = _tickOffset * _pointRadius
                             _points(_lineStyle).SSTotal = _points(_lineStyle).Ewmaxbar
                             _tickSpacing = _scaleMin * Sqrt(_pointRadius)
-                            Call LimitCalculator.AdjustCalcLimits(_tickOffset, _tickSpacing, _lineStyle, _reportPage, _parms, _points, _barSpacing, _barWidth)
+                            Call LimitCalculator.UpdateChartLimits(_tickOffset, _tickSpacing, _lineStyle, _reportPage, _parms, _points, _barSpacing, _barWidth)
                             _points(_lineStyle).Rprilimits.Upper = _parms.UpperSpec * _pointRadius
                             _points(_lineStyle).Rprilimits.Lower = _parms.LowerSpec * _pointRadius
                         Case 2
                             _points(_lineStyle).SSTotal = _points(_lineStyle).Ewmaxbar
                             _tickSpacing = _scaleMin
-                            Call LimitCalculator.AdjustCalcLimits(_tickOffset, _tickSpacing, _lineStyle, _reportPage, _parms, _points, _barSpacing, _barWidth)
+                            Call LimitCalculator.UpdateChartLimits(_tickOffset, _tickSpacing, _lineStyle, _reportPage, _parms, _points, _barSpacing, _barWidth)
                             _points(_lineStyle).Rprilimits.Upper = _parms.UpperSpec
                             _points(_lineStyle).Rprilimits.Lower = _parms.LowerSpec
                         Case 3
                             _points(_lineStyle).SSTotal = _points(_lineStyle).Ewmaxbar / _points(_lineStyle).Range
                             _tickSpacing = _scaleMin / Sqrt(_pointRadius)
-                            Call LimitCalculator.AdjustCalcLimits(_tickOffset, _tickSpacing, _lineStyle, _reportPage, _parms, _points, _barSpacing, _barWidth)
+                            Call LimitCalculator.UpdateChartLimits(_tickOffset, _tickSpacing, _lineStyle, _reportPage, _parms, _points, _barSpacing, _barWidth)
                             _points(_lineStyle).Rprilimits.Upper = _parms.UpperSpec
                             _points(_lineStyle).Rprilimits.Lower = _parms.LowerSpec
                         Case Else
