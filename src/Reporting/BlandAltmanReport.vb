@@ -212,7 +212,7 @@ Partial Friend NotInheritable Class BlandAltmanReport
         _analysis.CLAlphaStr =
         Format(_analysis.CILevel, StringTable.ReadString(119942))
 
-        StyleMapper.AppendLine(_panel.RichTextBox_Notes, GlobalSettings.Messages(65))
+        StyleMapper.AppendLine(_panel.RichTextBox_Notes, GlobalSettings.UpdateMessages(65))
 
         AutoReportModule.ResetDocumentState(_stainType)
         ChartHelpers.PollForCancel()

@@ -173,7 +173,7 @@ Namespace Reporting
                             AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), _options.Decimals, _rowValues(3), _options.Decimals, _rowValues(4), _options.Decimals, _rowValues(5), _options.Decimals, _rowValues(6), _options.Decimals, _rowValues(7), _options.Decimals, _rowValues(9), 0, _rowValues(10), 0, _writer, "", 0)
 
                             _rowValues(11) = StringTable.ReadString(582292)
-                            With .Members(1).Summaries(1)
+                            With .Members(1).Elements(1)
                                 _rowValues(12) = ListSamples.FormatNumberValue(.Phase, _options.ValueFormat)
                                 _rowValues(13) = ListSamples.FormatNumberValue(.Frequency, _options.SEFormat)
                                 _rowValues(14) = ListSamples.FormatNumberValue(.Efficiency, _options.ValueFormat)
@@ -233,7 +233,7 @@ Namespace Reporting
                                 _rowValues(1) = StringTable.ReadString(1225609)
                                 _rowValues(11) = StringTable.ReadString(1225632)
                                 _rowValues(12) = ListSamples.FormatNumberValue(.Restraints(2).Value, _options.ValueFormat)
-                                With .Members(1).Summaries(1)
+                                With .Members(1).Elements(1)
                                     _rowValues(13) = ListSamples.FormatNumberValue(.Frequency, _options.SEFormat)
                                     _rowValues(14) = ListSamples.FormatNumberValue(.Efficiency, _options.ValueFormat)
                                     _rowValues(15) = ListSamples.FormatNumberValue(.Loss, _options.ValueFormat)

@@ -62,7 +62,7 @@ Partial Module CoxModels
         Public LLSat As Double
         Public LLMin As Double
         Public LastNormGrad As Double
-        Public TermsInModel() As Double
+        Public TermsInModel() As Integer
         Public HierarchyType As Integer
         Public SaveCounts As Integer
         Public CountColumn As Double
@@ -89,14 +89,14 @@ Partial Module CoxModels
         Public DFDevRange As Double
         Public DFChi2Range As Double
         Public ResponseCategories As Double
-        Public ResidPMinMax As Double
-        Public ResidDMinMax As Double
-        Public HatMinMax As Double
-        Public DFBetaMinMax() As Double
-        Public DFCMinMax As Double
-        Public DFCBarMinMax As Double
-        Public DFDevMinMax As Double
-        Public DFChi2MinMax As Double
+        Public ResidPMinMax As LogLinearModels.MinMaxType
+        Public ResidDMinMax As LogLinearModels.MinMaxType
+        Public HatMinMax As LogLinearModels.MinMaxType
+        Public DFBetaMinMax() As LogLinearModels.MinMaxType
+        Public DFCMinMax As LogLinearModels.MinMaxType
+        Public DFCBarMinMax As LogLinearModels.MinMaxType
+        Public DFDevMinMax As LogLinearModels.MinMaxType
+        Public DFChi2MinMax As LogLinearModels.MinMaxType
     End Structure
 
     Partial Structure AnalysisData

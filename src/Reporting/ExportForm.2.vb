@@ -28,7 +28,7 @@ Partial Friend NotInheritable Class ExportForm
 				TopLabelPanel.LabelText = StringTable.ReadString(386467)
 				SidePanel.Visible = True
 				Me.Height = Me.Height + SidePanel.Height
-			Case Values._FileList.RenlevoSystem
+			Case Values._FileList.RENLEVO_S0z
 				TopLabelPanel.LabelText = StringTable.ReadString(386522)
 				ContentPanel.Visible = True
 				Me.Height = Me.Height + ContentPanel.Height
@@ -160,7 +160,7 @@ Partial Friend NotInheritable Class ExportForm
 		Try
 
 			Select Case FileSettings.Type
-				Case Values._FileList.ASCII_Fixed, Values._FileList.ASCII_Delimited, Values._FileList.ASCII_CSV, Values._FileList.Access, Values._FileList.RenlevoSystem
+				Case Values._FileList.ASCII_Fixed, Values._FileList.ASCII_Delimited, Values._FileList.ASCII_CSV, Values._FileList.Access, Values._FileList.RENLEVO_S0z
 					' When DoSheet is set, the dialog is never shown and the current FileSettings
 					' are used as they are.
 					If Not DoSheet Then
@@ -253,7 +253,7 @@ Partial Friend NotInheritable Class ExportForm
 						Call ExportInChunks()
 					Case Values._FileList.RENLEVO_S0
 						Call ExportValueLabels(FileName, True)
-					Case Values._FileList.RenlevoSystem
+					Case Values._FileList.RENLEVO_S0z
 						Call ExportValueLabels(FileName, False)
 					Case Else
 						Call WriteRange(1, _variableCount, 1)

@@ -25,7 +25,7 @@ Partial Friend NotInheritable Class ExportForm
       For listIndex = 1 To AppHost.ActiveDataFactory.GetActiveForm().ValueLabelData.ListCount
         SecondaryCount = SecondaryCount + 2
         _valueLabelLists(listIndex) = CType(AppHost.ActiveDataFactory.GetActiveForm().ValueLabelData.Lists(listIndex).Clone(), AppEnums.ValueLabelListType)
-        If FileSettings.Type = Values._FileList.RENLEVO_S0 Or FileSettings.Type = Values._FileList.RenlevoSystem Then
+        If FileSettings.Type = Values._FileList.RENLEVO_S0 Or FileSettings.Type = Values._FileList.RENLEVO_S0z Then
           ' For these file types the row count grows to the longest list, so every value and label
           ' fits in the output rows.
           If _valueLabelLists(listIndex).NumValueLabels > RowCount Then RowCount = _valueLabelLists(listIndex).NumValueLabels
@@ -81,7 +81,7 @@ Partial Friend NotInheritable Class ExportForm
             ReDim Preserve _valueLabelLists(AppHost.ActiveDataFactory.GetActiveForm().ValueLabelData.ListCount + addedLists)
             With _valueLabelLists(AppHost.ActiveDataFactory.GetActiveForm().ValueLabelData.ListCount + addedLists)
               .NumValueLabels = LabelFormatter.ParseLabelPairs(labelText, .Values, .Labels, False)
-              If FileSettings.Type = Values._FileList.RENLEVO_S0 Or FileSettings.Type = Values._FileList.RenlevoSystem Then
+              If FileSettings.Type = Values._FileList.RENLEVO_S0 Or FileSettings.Type = Values._FileList.RENLEVO_S0z Then
                 If .NumValueLabels > RowCount Then RowCount = .NumValueLabels
               End If
               _variables(_variableCount + SecondaryCount - 1).Name2 = Me.MakeUniqueName(_variables(varIndex).Name2 & StringTable.ReadString(387699), _variableCount + SecondaryCount - 2)

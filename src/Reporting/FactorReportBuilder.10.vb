@@ -175,7 +175,7 @@ Namespace Reporting
 
                                 _rowValues(11) = StringTable.ReadString(582292)
 
-                                With .Members(1).Summaries(1)
+                                With .Members(1).Elements(1)
                                     _rowValues(12) = ListSamples.FormatNumberValue(.Phase, _analysis.ValueFormat)
                                     _rowValues(13) = ListSamples.FormatNumberValue(.Frequency, _analysis.SEFormat)
                                     _rowValues(14) = ListSamples.FormatNumberValue(.Efficiency, _analysis.ValueFormat)
@@ -237,7 +237,7 @@ Namespace Reporting
                                     _rowValues(11) = StringTable.ReadString(1225632)
                                     _rowValues(12) = ListSamples.FormatNumberValue(.Restraints(2).Value, _analysis.ValueFormat)
 
-                                    With .Members(1).Summaries(1)
+                                    With .Members(1).Elements(1)
                                         _rowValues(13) = ListSamples.FormatNumberValue(.Frequency, _analysis.SEFormat)
                                         _rowValues(14) = ListSamples.FormatNumberValue(.Efficiency, _analysis.ValueFormat)
                                         _rowValues(15) = ListSamples.FormatNumberValue(.Loss, _analysis.ValueFormat)

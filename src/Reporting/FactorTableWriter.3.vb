@@ -705,14 +705,14 @@ Partial Friend NotInheritable Class FactorTableWriter
 
 				'CI of separately estimated OR
 				With rows(resultRow)
-					With .Members(measure).Summaries(0)
+					With .Members(measure).Elements(0)
 						.Length = settings.Span
 						.Kind = settings.ColumnCount
 						.Id = settings.Bays
 						.Group = settings.Group
 						.Sequence = settings.Sequence
 					End With
-					With .Members(measure).Summaries(1)
+					With .Members(measure).Elements(1)
 						.Length = settings.Span
 						.Kind = settings.ColumnCount
 						.Id = settings.Bays
@@ -821,13 +821,13 @@ Partial Friend NotInheritable Class FactorTableWriter
 		Next
 
 		With rows(resultRow)
-			With .Members(measure).Summaries(0)
+			With .Members(measure).Elements(0)
 				.Kind = settings.ColumnCount
 				.Id = settings.Bays
 				.Group = settings.Group
 				.Sequence = measure
 			End With
-			With .Members(measure).Summaries(1)
+			With .Members(measure).Elements(1)
 				.Kind = settings.ColumnCount
 				.Id = settings.Bays
 				.Group = settings.Group

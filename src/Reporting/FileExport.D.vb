@@ -222,11 +222,11 @@ Partial Friend NotInheritable Class ExportForm
    ''' </summary>
    Private Function GetNonEmptyColumnCount() 'Fetch the data
       Dim count As Integer 'Answer
-      If GlobalSettings.AppOptions.ShowPrompt And GlobalSettings.AppOptions.ColumnCountMode <> AppEnums.DefaultChoice.Off Then
-         Return GlobalSettings.AppOptions.CachedColumnCount
+      If GlobalSettings.CurrentDataSetInfo.ShowPrompt And GlobalSettings.CurrentDataSetInfo.ExportColumnSelection <> AppEnums.DefaultChoice.Off Then
+         Return GlobalSettings.CurrentDataSetInfo.Columns
       Else
          count = AppHost.ActiveDataFactory.GetActiveForm().Sheet.NonEmptyColumnCount
-         GlobalSettings.AppOptions.CachedColumnCount = count
+         GlobalSettings.CurrentDataSetInfo.Columns = count
          Return count 'This increases the speed for bigger files
       End If
 

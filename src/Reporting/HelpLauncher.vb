@@ -31,7 +31,7 @@ Namespace Reporting
                 Dim result As Integer = NativeMethods.StartProgram(helpProgram, s)
             End If
             ' Every request is logged, whichever path was taken.
-            GlobalSettings.Diagnostics2.ErrorLog.WriteEntry(s)
+            GlobalSettings.CurrentLicenseInfo.ErrorLog.WriteEntry(s)
 
         End Sub
 

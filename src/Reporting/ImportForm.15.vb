@@ -414,7 +414,7 @@ Partial Friend NotInheritable Class ImportForm
 	''' </summary>
 	Private Function GetSpecialDataType(ByVal ColNum As Integer) As Values.DataKind
 		Dim J2 As Integer
-		GetSpecialDataType = Values.DataKind.Numeric2
+		GetSpecialDataType = Values.DataKind.Primary
 		For J2 = 1 To SourceFile.NumSpecialDataTypes
 			If ColNum = SourceFile.SDTNewVarNo(J2) Then
 				GetSpecialDataType = SourceFile.SDTDataType(J2)

@@ -35,7 +35,7 @@ Partial Friend NotInheritable Class ImportForm
                     ReadDelimitedData()
                     LoadData(True)
 
-                Case Values._FileList.RENLEVO_S0, Values._FileList.RenlevoSystem
+                Case Values._FileList.RENLEVO_S0, Values._FileList.RENLEVO_S0z
                     ImportFile(True)
 
                 Case Else

@@ -432,7 +432,7 @@ Partial Friend NotInheritable Class ImportForm
                     ReadDelimitedData()
 
                 ' These types load nothing here and also skip the variable selection below.
-                Case Values._FileList.RENLEVO_S0, Values._FileList.RenlevoSystem
+                Case Values._FileList.RENLEVO_S0, Values._FileList.RENLEVO_S0z
 
                 Case Else
                     If SourceFile.HasTables Or SourceFile.HasSheets Then
@@ -477,7 +477,7 @@ Partial Friend NotInheritable Class ImportForm
             End Select
 
             Select Case SourceFile.Type
-                Case Values._FileList.RENLEVO_S0, Values._FileList.RenlevoSystem
+                Case Values._FileList.RENLEVO_S0, Values._FileList.RENLEVO_S0z
 
 
                 Case Else ' All other data types.

@@ -22,7 +22,7 @@ Partial Friend NotInheritable Class ImportForm
 
             ' These two native types go through ImportFile whatever the column count; every other
             ' type needs at least one selected variable.
-            If SourceFile.Type = Values._FileList.RENLEVO_S0 Or SourceFile.Type = Values._FileList.RenlevoSystem Then
+            If SourceFile.Type = Values._FileList.RENLEVO_S0 Or SourceFile.Type = Values._FileList.RENLEVO_S0z Then
                 ImportFile(False)
             ElseIf _columnCount <= 0 Then
                 ' Restore the normal cursor before the message box so it is not shown over a wait

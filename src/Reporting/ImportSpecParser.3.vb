@@ -82,7 +82,7 @@ Partial Module ImportSpecParser
                 Select Case CurrentDatasheet._backupFile.Type
                     Case Values._FileList.Excel_XLS, Values._FileList.Excel_XLSX
                         PageTxt = ListSamples.Quote(StringTable.ReadString(519842), False) & StringTable.ReadString(50523)
-                    Case Values._FileList.RENLEVO_S0, Values._FileList.RenlevoSystem
+                    Case Values._FileList.RENLEVO_S0, Values._FileList.RENLEVO_S0z
                         PageTxt = ListSamples.Quote(StringTable.ReadString(385320), False) & StringTable.ReadString(50523)
                     Case Else
                         PageTxt = ListSamples.Quote(CurrentDatasheet._backupFile.Type.ToString, False) & StringTable.ReadString(50523)
@@ -137,7 +137,7 @@ Partial Module ImportSpecParser
                         Else
                             PageTxt = PageTxt & ListSamples.Quote("", False) & StringTable.ReadString(50523)
                         End If
-                    Case Values._FileList.RenlevoSystem
+                    Case Values._FileList.RENLEVO_S0z
                         PageTxt = PageTxt & CStr(CurrentDatasheet._backupFile.NumEmptyAddOnVars) & StringTable.ReadString(50523)
                         PageTxt = PageTxt & CStr(CurrentDatasheet._backupFile.TextFieldLength) & StringTable.ReadString(50523)
                         PageTxt = PageTxt & CStr(CurrentDatasheet._backupFile.ExtraTextFields) & StringTable.ReadString(50523)

@@ -368,7 +368,7 @@ Partial Module ImportSpecParser
       Select Case GlobalSettings.CurrentFileInfoType.Type
          Case Values._FileList.Excel_XLS, Values._FileList.Excel_XLSX
             S = ListSamples.Quote(StringTable.ReadString(519842), False) & StringTable.ReadString(50523)
-         Case Values._FileList.RENLEVO_S0, Values._FileList.RenlevoSystem
+         Case Values._FileList.RENLEVO_S0, Values._FileList.RENLEVO_S0z
             S = ListSamples.Quote(StringTable.ReadString(385320), False) & StringTable.ReadString(50523)
          Case Else
             ' For any other type, the enum member name is written as text.

@@ -53,7 +53,6 @@ Partial Module MetaDataModel
     End Structure
 
     Partial Structure MemberData
-        Public Summaries() As Double
         Public Cells() As MetaDataModel.GroupSummary
     End Structure
 

@@ -19,7 +19,7 @@ Partial Friend NotInheritable Class ParameterOptimizer
         _reportWriter.FirstSectionTitle = 1
         ' There must be at least as many usable observations as parameters.
         If _plotParams.NumNmObs < _plotParams.NumParms Then
-            _errorMessage = GlobalSettings.Messages(588)
+            _errorMessage = GlobalSettings.UpdateMessages(588)
             Exit Sub
         End If
 
@@ -95,7 +95,7 @@ TryNewLambda:
         Next _obsCursor
 
         _reportCounter = _reportCounter + 1
-        StyleMapper.AppendLine(_outputPanel.RichTextBox_Notes, GlobalSettings.Messages(589) + _
+        StyleMapper.AppendLine(_outputPanel.RichTextBox_Notes, GlobalSettings.UpdateMessages(589) + _
                 StringTable.ReadString(50523) + CStr(_reportCounter))
 
         '   NM - No. of parameters squared = 1/2 p(p+1). Copy the (upper triangular)
@@ -267,7 +267,7 @@ TryNewLambda:
                     '   ---------------------------------
                     ComputeSumsOfSquares()
                     If _plotParams.CantCompute <> 0 Then
-                        _errorMessage = GlobalSettings.Messages(590)
+                        _errorMessage = GlobalSettings.UpdateMessages(590)
                         Exit Sub
                     End If
 

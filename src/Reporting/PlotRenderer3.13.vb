@@ -248,7 +248,7 @@ Partial Module PlotRenderer3
             Case Else
                 Exit Sub
         End Select
-        With GlobalSettings.SymbolRegistry.Details(Group2)
+        With GlobalSettings.DefaultTextSymbol.D(Group2)
             ' Only group 6 (Group 10 of the title buttons) shifts its codes by Size.
             If Group2 <> 6 Then
                 Size = 0

@@ -362,20 +362,20 @@ Partial Module PlotRenderer3
                 .DDWT.LabelTextString = StringTable.ReadString(571762)
                 ReDim .DDWT.B(.DDWT.ButtonCount)
             End With
-            For I = 1 To GlobalSettings.BrightnessTables.BaseCount
-                RenderLineBitmap(ButtonWidth, ButtonHeight, LineWidth, Color.LightGray, 1, GlobalSettings.BrightnessTables.BaseColors(I), DD.DDWT.B(I).Image)
+            For I = 1 To GlobalSettings.XAxisOptions.PrimaryCount
+                RenderLineBitmap(ButtonWidth, ButtonHeight, LineWidth, Color.LightGray, 1, GlobalSettings.XAxisOptions.PrimaryLines(I), DD.DDWT.B(I).Image)
             Next I
         End If
         ' The saturation row always starts after the BaseCount slots, even when the base row was
         ' not drawn in this call.
         If MatchesAny(BoxStyle, 0, 3, 2) Then
-            For I = 1 To GlobalSettings.BrightnessTables.MaxSaturationIndex
-                RenderLineBitmap(ButtonWidth, ButtonHeight, LineWidth, Color.LightGray, 1, GlobalSettings.BrightnessTables.SaturationRowCounts(I), DD.DDWT.B(I + GlobalSettings.BrightnessTables.BaseCount).Image)
+            For I = 1 To GlobalSettings.XAxisOptions.MaxSaturationIndex
+                RenderLineBitmap(ButtonWidth, ButtonHeight, LineWidth, Color.LightGray, 1, GlobalSettings.XAxisOptions.SaturationRowCounts(I), DD.DDWT.B(I + GlobalSettings.XAxisOptions.PrimaryCount).Image)
             Next I
         End If
         If MatchesAny(BoxStyle, 0, 3, 1) Then
-            For I = 1 To GlobalSettings.BrightnessTables.MaxHueIndex
-                RenderLineBitmap(ButtonWidth, ButtonHeight, LineWidth, Color.LightGray, 1, GlobalSettings.BrightnessTables.HueRowCounts(I), DD.DDWT.B(I + GlobalSettings.BrightnessTables.BaseCount + GlobalSettings.BrightnessTables.MaxSaturationIndex).Image)
+            For I = 1 To GlobalSettings.XAxisOptions.MaxHueIndex
+                RenderLineBitmap(ButtonWidth, ButtonHeight, LineWidth, Color.LightGray, 1, GlobalSettings.XAxisOptions.HueRowCounts(I), DD.DDWT.B(I + GlobalSettings.XAxisOptions.PrimaryCount + GlobalSettings.XAxisOptions.MaxSaturationIndex).Image)
             Next I
         End If
     End Sub

@@ -234,7 +234,7 @@ Namespace Reporting
 
 				Case Is = ".S0" : info.Type = Values._FileList.RENLEVO_S0
 
-				Case Is = ".S0z" : info.Type = Values._FileList.RenlevoSystem
+				Case Is = ".S0z" : info.Type = Values._FileList.RENLEVO_S0z
 
 				Case Is = ".mdb", ".accdb" : info.Type = Values._FileList.Access : info.HasTables = True
 

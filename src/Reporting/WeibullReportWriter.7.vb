@@ -81,9 +81,9 @@ Partial Friend NotInheritable Class WeibullReportWriter
             ' StartRow is advanced before storing, so the first value lands one row below the
             ' entry value.
             StartRow += 1
-            If GlobalSettings.ItemSelection.Active Then
+            If GlobalSettings.CurrentProcDataStorage.Active Then
                For Dist = 21 To 25
-                  If GlobalSettings.ItemSelection.IsEnabled(Dist) Then
+                  If GlobalSettings.CurrentProcDataStorage.ItemIsActive(Dist) Then
                      Select Case Dist
                         Case 21 : ProcDataHelpers.StoreDouble(DataMatrix(0, PointIndex), StartRow, Dist, 0) : Continue For
                         Case 22 : ProcDataHelpers.StoreValue(CellValues(GroupIndex), StartRow, Dist, 0) : Continue For

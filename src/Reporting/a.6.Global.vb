@@ -759,7 +759,7 @@ Partial Module MacroRunner
                             FileInfo.TableBaseName = StringTable.ReadString(65128)
                         End If
 
-                    Case Values._FileList.RenlevoSystem
+                    Case Values._FileList.RENLEVO_S0z
                         ' The defaults are 10 empty add-on variables, a text field length of 10, 5
                         ' extra text fields and an extra field length of 25.
                         FileInfo.NumEmptyAddOnVars = 10

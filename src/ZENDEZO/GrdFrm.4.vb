@@ -191,7 +191,7 @@ Partial Public NotInheritable Class GrdFrm
         End If
         ProcDataHelpers.UpdateAutoRecoverTimer()
         ComplianceUpdater.Update()
-        GlobalSettings.Diagnostics2.ErrorLog.Flush()
+        GlobalSettings.CurrentLicenseInfo.ErrorLog.Flush()
     End Sub
 
     Private Sub KeepHelperTopMost(sender As Object, e As EventArgs) Handles Me.Activated

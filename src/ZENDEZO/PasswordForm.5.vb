@@ -378,7 +378,7 @@ Partial Public NotInheritable Class PasswordForm
         System.Windows.Forms.Cursor.Current = Cursors.Default
         ' For procedure keys this logs only the number, because the prefix has already been
         ' stripped.
-        GlobalSettings.Diagnostics2.ErrorLog.Record(NodeNumString)
+        GlobalSettings.CurrentLicenseInfo.ErrorLog.Record(NodeNumString)
     End Sub
 
     'Add chilld node
