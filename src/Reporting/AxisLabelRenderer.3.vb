@@ -432,8 +432,8 @@ Partial Module AxisLabelRenderer
 
                 ' The value axes use the distribution-aware routine, and the probability axes use
                 ' the general one.
-                Call DrawProbAxisPart(-1, Prob.Axis(0), Prob.ProbParams.Distribution, Prob.ProbParams.Shape, Prob.Symbols, Prob.Meta, GR2)
-                Call DrawProbAxisPart(-1, Prob.Axis(1), Prob.ProbParams.Distribution, Prob.ProbParams.Shape, Prob.Symbols, Prob.Meta, GR2)
+                Call AxisHelper.DrawAxisPart(-1, Prob.Axis(0), Prob.Meta, GR2)
+                Call AxisHelper.DrawAxisPart(-1, Prob.Axis(1), Prob.Meta, GR2)
 
 
                 Call AxisHelper.DrawAxisPart(-1, Prob.Axis(2), Prob.Meta, GR2)
@@ -513,8 +513,8 @@ Partial Module AxisLabelRenderer
 
                         Case 7
 
-                            If Prob.Axis(0).Line.Active = 1 Then DrawProbAxisPart(7, Prob.Axis(0), Prob.ProbParams.Distribution, Prob.ProbParams.Shape, Prob.Symbols, Prob.Meta, GR2)
-                            If Prob.Axis(1).Line.Active = 1 Then DrawProbAxisPart(7, Prob.Axis(1), Prob.ProbParams.Distribution, Prob.ProbParams.Shape, Prob.Symbols, Prob.Meta, GR2)
+                            If Prob.Axis(0).Line.Active = 1 Then AxisHelper.DrawAxisPart(7, Prob.Axis(0), Prob.Meta, GR2)
+                            If Prob.Axis(1).Line.Active = 1 Then AxisHelper.DrawAxisPart(7, Prob.Axis(1), Prob.Meta, GR2)
 
 
                         Case 9
@@ -523,12 +523,12 @@ Partial Module AxisLabelRenderer
                             OutOfRange = False
                             If Prob.Axis(0).TickMajor.Active Then OutOfRange = True
                             If Prob.Axis(0).TickMinor.Active Then OutOfRange = True
-                            If OutOfRange Then DrawProbAxisPart(9, Prob.Axis(0), Prob.ProbParams.Distribution, Prob.ProbParams.Shape, Prob.Symbols, Prob.Meta, GR2)
+                            If OutOfRange Then AxisHelper.DrawAxisPart(9, Prob.Axis(0), Prob.Meta, GR2)
 
                             OutOfRange = False
                             If Prob.Axis(1).TickMajor.Active Then OutOfRange = True
                             If Prob.Axis(1).TickMinor.Active Then OutOfRange = True
-                            If OutOfRange Then DrawProbAxisPart(9, Prob.Axis(1), Prob.ProbParams.Distribution, Prob.ProbParams.Shape, Prob.Symbols, Prob.Meta, GR2)
+                            If OutOfRange Then AxisHelper.DrawAxisPart(9, Prob.Axis(1), Prob.Meta, GR2)
 
 
                         Case 3
@@ -537,11 +537,11 @@ Partial Module AxisLabelRenderer
                             OutOfRange = False
                             If Prob.Axis(0).GridMajor.Active Then OutOfRange = True
                             If Prob.Axis(0).GridMinor.Active Then OutOfRange = True
-                            If OutOfRange Then DrawProbAxisPart(3, Prob.Axis(0), Prob.ProbParams.Distribution, Prob.ProbParams.Shape, Prob.Symbols, Prob.Meta, GR2)
+                            If OutOfRange Then AxisHelper.DrawAxisPart(3, Prob.Axis(0), Prob.Meta, GR2)
                             If Not OutOfRange Then
                                 If Prob.Axis(1).GridMajor.Active Then OutOfRange = True
                                 If Prob.Axis(1).GridMinor.Active Then OutOfRange = True
-                                If OutOfRange Then DrawProbAxisPart(3, Prob.Axis(1), Prob.ProbParams.Distribution, Prob.ProbParams.Shape, Prob.Symbols, Prob.Meta, GR2)
+                                If OutOfRange Then AxisHelper.DrawAxisPart(3, Prob.Axis(1), Prob.Meta, GR2)
                             End If
 
                             'draw lines for any refs

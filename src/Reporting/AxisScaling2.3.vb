@@ -436,10 +436,10 @@ Partial Module AxisScaling2
 
                 If BackgroundWorker1.CancellationPending = True Then Return
 
-                DendroLayout.GridLines(-1, Plt.Parms.VtDen, Plt.Axis(Plt.Parms.VtDen), Plt.Meta, Plt.Plot, Plt.Parms, Plt.GridLine1, Plt.GridLine2, g)
-                DendroLayout.GridLines(-1, Plt.Parms.VtHet, Plt.Axis(Plt.Parms.VtHet), Plt.Meta, Plt.Plot, Plt.Parms, Plt.GridLine1, Plt.GridLine2, g)
-                DendroLayout.GridLines(-1, Plt.Parms.HtHet, Plt.Axis(Plt.Parms.HtHet), Plt.Meta, Plt.Plot, Plt.Parms, Plt.GridLine1, Plt.GridLine2, g)
-                DendroLayout.GridLines(-1, Plt.Parms.HtDen, Plt.Axis(Plt.Parms.HtDen), Plt.Meta, Plt.Plot, Plt.Parms, Plt.GridLine1, Plt.GridLine2, g)
+                AxisHelper.DrawAxisPart(-1, Plt.Axis(Plt.Parms.VtDen), Plt.Meta, g)
+                AxisHelper.DrawAxisPart(-1, Plt.Axis(Plt.Parms.VtHet), Plt.Meta, g)
+                AxisHelper.DrawAxisPart(-1, Plt.Axis(Plt.Parms.HtHet), Plt.Meta, g)
+                AxisHelper.DrawAxisPart(-1, Plt.Axis(Plt.Parms.HtDen), Plt.Meta, g)
 
                 ' SpaceVars and SpaceRows are percentages of the plot width and height. Layouts 2,
                 ' 3, 5 and 7 use the complement for X, and layouts 1, 3, 6 and 7 use it for Y.
@@ -633,7 +633,7 @@ Partial Module AxisScaling2
                             If Plt.GridLine1(0).Active Then blnMissing = True
                             If Plt.GridLine2(0).Active Then blnMissing = True
                             If blnMissing = True Then
-                                DendroLayout.DrawGridLines(2, Plt.Parms.HtDen, Plt.Axis(Plt.Parms.HtDen), Plt.Meta, Plt.Plot, Plt.Parms, Plt.GridLine1, Plt.GridLine2, g)
+                                AxisHelper.DrawAxisPart(2, Plt.Axis(Plt.Parms.HtDen), Plt.Meta, g)
                             End If
 
 
@@ -643,7 +643,7 @@ Partial Module AxisScaling2
                             If Plt.GridLine1(1).Active Then blnMissing = True
                             If Plt.GridLine2(1).Active Then blnMissing = True
                             If blnMissing = True Then
-                                DendroLayout.DrawGridLines(3, Plt.Parms.VtDen, Plt.Axis(Plt.Parms.VtDen), Plt.Meta, Plt.Plot, Plt.Parms, Plt.GridLine1, Plt.GridLine2, g)
+                                AxisHelper.DrawAxisPart(3, Plt.Axis(Plt.Parms.VtDen), Plt.Meta, g)
                             End If
 
                         Case 4
@@ -651,14 +651,14 @@ Partial Module AxisScaling2
                             Dim VE As Int32 = Plt.Parms.VtHet
                             ' Codes 4 and 7 each draw the axis lines for one dendrogram axis and
                             ' the heat-map axis on the other direction.
-                            If Plt.Axis(DE).Line.Active = OffOn.On Then DendroLayout.DrawGridLines(4, DE, Plt.Axis(DE), Plt.Meta, Plt.Plot, Plt.Parms, Plt.GridLine1, Plt.GridLine2, g)
-                            If Plt.Axis(VE).Line.Active = OffOn.On Then DendroLayout.DrawGridLines(4, VE, Plt.Axis(VE), Plt.Meta, Plt.Plot, Plt.Parms, Plt.GridLine1, Plt.GridLine2, g)
+                            If Plt.Axis(DE).Line.Active = OffOn.On Then AxisHelper.DrawAxisPart(4, Plt.Axis(DE), Plt.Meta, g)
+                            If Plt.Axis(VE).Line.Active = OffOn.On Then AxisHelper.DrawAxisPart(4, Plt.Axis(VE), Plt.Meta, g)
 
                         Case 7
                             Dim DE As Int32 = Plt.Parms.VtDen
                             Dim VE As Int32 = Plt.Parms.HtHet
-                            If Plt.Axis(DE).Line.Active = OffOn.On Then DendroLayout.DrawGridLines(7, DE, Plt.Axis(DE), Plt.Meta, Plt.Plot, Plt.Parms, Plt.GridLine1, Plt.GridLine2, g)
-                            If Plt.Axis(VE).Line.Active = OffOn.On Then DendroLayout.DrawGridLines(7, VE, Plt.Axis(VE), Plt.Meta, Plt.Plot, Plt.Parms, Plt.GridLine1, Plt.GridLine2, g)
+                            If Plt.Axis(DE).Line.Active = OffOn.On Then AxisHelper.DrawAxisPart(7, Plt.Axis(DE), Plt.Meta, g)
+                            If Plt.Axis(VE).Line.Active = OffOn.On Then AxisHelper.DrawAxisPart(7, Plt.Axis(VE), Plt.Meta, g)
 
 
                         Case 5
@@ -677,18 +677,18 @@ Partial Module AxisScaling2
                             blnMissing = False
                             If Plt.Axis(Plt.Parms.HtDen).TickMajor.Active Then blnMissing = True
                             If blnMissing = True Then
-                                DendroLayout.DrawGridLines(6, Plt.Parms.HtDen, Plt.Axis(Plt.Parms.HtDen), Plt.Meta, Plt.Plot, Plt.Parms, Plt.GridLine1, Plt.GridLine2, g)
+                                AxisHelper.DrawAxisPart(6, Plt.Axis(Plt.Parms.HtDen), Plt.Meta, g)
                             End If
                         Case 9
                             blnMissing = False
                             If Plt.Axis(Plt.Parms.VtDen).TickMajor.Active Then blnMissing = True
                             If blnMissing = True Then
-                                DendroLayout.DrawGridLines(9, Plt.Parms.VtDen, Plt.Axis(Plt.Parms.VtDen), Plt.Meta, Plt.Plot, Plt.Parms, Plt.GridLine1, Plt.GridLine2, g)
+                                AxisHelper.DrawAxisPart(9, Plt.Axis(Plt.Parms.VtDen), Plt.Meta, g)
                             End If
                             blnMissing = False
                             If Plt.Axis(Plt.Parms.VtHet).TickMajor.Active Then blnMissing = True
                             If blnMissing = True Then
-                                DendroLayout.GridLines(9, Plt.Parms.VtHet, Plt.Axis(Plt.Parms.VtHet), Plt.Meta, Plt.Plot, Plt.Parms, Plt.GridLine1, Plt.GridLine2, g)
+                                AxisHelper.DrawAxisPart(9, Plt.Axis(Plt.Parms.VtHet), Plt.Meta, g)
                             End If
 
                         Case 10
