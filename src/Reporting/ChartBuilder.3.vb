@@ -17,7 +17,7 @@ Namespace Reporting
             Dim k2 As Integer
 
             If (d.ShowBackgroundFill) Then
-                k1 = Color.FromArgb(ColorBuilder.TransparencyToAlpha(d.BackgroundTransparency), d.BackgroundFill.SolidColor)
+                k1 = Color.FromArgb(PlotFormFactory.PercentToAlpha(d.BackgroundTransparency), d.BackgroundFill.SolidColor)
                 k2 = d.BackgroundTransparency
             Else
                 ' With the background fill off, alpha 0 and transparency 100 keep the chart

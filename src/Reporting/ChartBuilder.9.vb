@@ -112,7 +112,7 @@ Namespace Reporting
             frameStyle = New NStandardFrameStyle()
             frameStyle.InnerBevelStyle = FrameBevelStyle.None
             frameStyle.OuterBevelStyle = FrameBevelStyle.None
-            frameStyle.InnerBorderColor = Color.FromArgb(ColorBuilder.TransparencyToAlpha(transparency), borderColor)
+            frameStyle.InnerBorderColor = Color.FromArgb(PlotFormFactory.PercentToAlpha(transparency), borderColor)
             frameStyle.OuterBorderWidth = ToLength(0.0)
             frameStyle.InnerBorderWidth = ToLength(CSng(width))
         End Sub

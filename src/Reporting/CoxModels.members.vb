@@ -101,7 +101,7 @@ Partial Module CoxModels
 
     Partial Structure AnalysisData
         Public ForAccept As Double
-        Public XWasUsed() As Double
+        Public XWasUsed() As Integer
         Public LogLikeFull As Double
         Public LogLike0Init As Double
         Public StatR2Init As Double

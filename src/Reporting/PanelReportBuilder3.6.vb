@@ -121,7 +121,7 @@ Namespace Reporting
                 ' With several panels, the section table is printed first without decimal specs,
                 ' and then the arrays are rebuilt for the per-panel table.
                 If _panelSettings.PanelCount > 1 Then
-                    AutoReportModule.CreateReport(StringTable.ReadString(1313236), headings, cells,
+                    AutoReportModule.WriteTable3(StringTable.ReadString(1313236), headings, cells,
                         alignments, Nothing, titles, 0, Nothing,
                         0, _heading, 1, _sampleSize, "", "", 7, 0, 1, 0.25, 0.5, StringTable.ReadString(1309663))
 
@@ -252,13 +252,13 @@ Namespace Reporting
                     Next
                     ' The panel table carries no title lines, because they were already printed
                     ' with the section table.
-                    AutoReportModule.CreateReport(StringTable.ReadString(1313236), headings, cells,
+                    AutoReportModule.WriteTable3(StringTable.ReadString(1313236), headings, cells,
                         alignments, decimalSpecs, Nothing, 0, Nothing,
                         0, _heading, 1, -1, "", "", 9, 0, 1, 0.25, 0.5, StringTable.ReadString(809100))
                 Else
                     ' With a single panel, only the section table is printed, together with the
                     ' title lines.
-                    AutoReportModule.CreateReport(StringTable.ReadString(1313236), headings, cells,
+                    AutoReportModule.WriteTable3(StringTable.ReadString(1313236), headings, cells,
                         alignments, Nothing, titles, 0, Nothing,
                         0, _heading, MatrixPrintHelpers.Defaults.Center, _sampleSize, "", "", AutoReportModule.BlockKind.Default2, _Precision.Double, 1, 0.25, 0.5, "")
                 End If

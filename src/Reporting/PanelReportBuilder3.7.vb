@@ -222,7 +222,7 @@ Namespace Reporting
                 titles = New String() {StringTable.ReadString(1312634) & _subtitle,
                                        If(_showUnits, StringTable.ReadString(526078), StringTable.ReadString(526051)) & StringTable.ReadString(1312683) & _reportScale}
 
-                Call AutoReportModule.CreateReport(StringTable.ReadString(811758), header, cells, alignments, Nothing, titles, 0, notes, 0, _heading,
+                Call AutoReportModule.WriteTable3(StringTable.ReadString(811758), header, cells, alignments, Nothing, titles, 0, notes, 0, _heading,
                                                    MatrixPrintHelpers.Defaults.Center, AutoReportModule.AutoDecimalFormatSpec.Automatic, "", "",
                                                    AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double, 1.0F, 0.25F, 0.5F, "")
 

@@ -240,12 +240,12 @@ Namespace Reporting
 						_heading.AutoReport.NumSubheadings1 = subheadings.GetUpperBound(0)
 						_heading.AutoReport.Subheadings1 = subheadings
 						AutoReportModule.ApplyReportLayout(_heading, MatrixPrintHelpers.Defaults.Center, CType(_sampleSize, AutoReportModule.AutoDecimalFormatSpec), "", "", AutoReportModule.BlockKind.Heading, ZENDEZO.Enums._Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
-						AutoReportModule.CreateReport(tableTitle, summaryTitles, summaryData, summaryAlignments, Nothing, Nothing, 0, Nothing, 0, _heading, MatrixPrintHelpers.Defaults.Center, CType(_sampleSize, AutoReportModule.AutoDecimalFormatSpec), "", "", AutoReportModule.BlockKind.SummaryTable, ZENDEZO.Enums._Precision.Single, 1.0F, 0.25F, 0.5F, StringTable.ReadString(808456))
+						AutoReportModule.WriteTable3(tableTitle, summaryTitles, summaryData, summaryAlignments, Nothing, Nothing, 0, Nothing, 0, _heading, MatrixPrintHelpers.Defaults.Center, CType(_sampleSize, AutoReportModule.AutoDecimalFormatSpec), "", "", AutoReportModule.BlockKind.SummaryTable, ZENDEZO.Enums._Precision.Single, 1.0F, 0.25F, 0.5F, StringTable.ReadString(808456))
 					Else
-						AutoReportModule.CreateReport(tableTitle, summaryTitles, summaryData, summaryAlignments, Nothing, subheadings, 0, Nothing, 0, _heading, MatrixPrintHelpers.Defaults.Center, CType(_sampleSize, AutoReportModule.AutoDecimalFormatSpec), "", "", AutoReportModule.BlockKind.Summary, ZENDEZO.Enums._Precision.Single, 1.0F, 0.25F, 0.5F, StringTable.ReadString(808456))
+						AutoReportModule.WriteTable3(tableTitle, summaryTitles, summaryData, summaryAlignments, Nothing, subheadings, 0, Nothing, 0, _heading, MatrixPrintHelpers.Defaults.Center, CType(_sampleSize, AutoReportModule.AutoDecimalFormatSpec), "", "", AutoReportModule.BlockKind.Summary, ZENDEZO.Enums._Precision.Single, 1.0F, 0.25F, 0.5F, StringTable.ReadString(808456))
 					End If
 					' Each panel's detail table is issued after that panel's summary.
-					AutoReportModule.CreateReport(tableTitle, columnTitles, detailData, columnAlignments, columnFormats, Nothing, 0, Nothing, 0, _heading, MatrixPrintHelpers.Defaults.Center, AutoReportModule.AutoDecimalFormatSpec.None, "", "", AutoReportModule.BlockKind.DetailTable, ZENDEZO.Enums._Precision.Single, 1.0F, 0.25F, 0.5F, StringTable.ReadString(1315870))
+					AutoReportModule.WriteTable3(tableTitle, columnTitles, detailData, columnAlignments, columnFormats, Nothing, 0, Nothing, 0, _heading, MatrixPrintHelpers.Defaults.Center, AutoReportModule.AutoDecimalFormatSpec.None2, "", "", AutoReportModule.BlockKind.DetailTable, ZENDEZO.Enums._Precision.Single, 1.0F, 0.25F, 0.5F, StringTable.ReadString(1315870))
 				Next
 
 			End If

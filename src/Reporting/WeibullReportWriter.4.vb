@@ -41,14 +41,14 @@ Namespace Reporting
                 ' matrices rather than from the Weibull rows.
                 Select Case kind
                     Case KMPlotFileModule.PlotKind.YTickMarks
-                        LinePlotBuilder.BuildWeibullPlot(kind, group, Dataset, DataRows, lines(1).Groups(groupIndex))
-                        LinePlotBuilder.BuildCurveFrom3DArray(kind, group, Parms.NumSurvivors, Dataset, _confidenceGrid, lines(2).Groups(groupIndex))
+                        LinePlotBuilder.FillWeibullSeries(kind, group, Dataset, DataRows, lines(1).Groups(groupIndex))
+                        LinePlotBuilder.FillSurvivorSeries(kind, group, Parms.NumSurvivors, Dataset, _confidenceGrid, lines(2).Groups(groupIndex))
                     Case KMPlotFileModule.PlotKind.XGridLines
-                        LinePlotBuilder.BuildWeibullPlot(kind, group, Dataset, DataRows, lines(1).Groups(groupIndex))
-                        LinePlotBuilder.BuildCurveFrom3DArray(kind, group, Parms.NumSurvivors, Dataset, LowerGrid, lines(2).Groups(groupIndex))
+                        LinePlotBuilder.FillWeibullSeries(kind, group, Dataset, DataRows, lines(1).Groups(groupIndex))
+                        LinePlotBuilder.FillSurvivorSeries(kind, group, Parms.NumSurvivors, Dataset, LowerGrid, lines(2).Groups(groupIndex))
                     Case KMPlotFileModule.PlotKind.YGridLines
-                        LinePlotBuilder.BuildCurveFromArrays(group, Parms.NumSurvivors, Dataset, Matrix1, ProbabilityMatrix, ErrorMatrix, lines(1).Groups(groupIndex))
-                        LinePlotBuilder.BuildCurveFrom3DArray(kind, group, Parms.NumSurvivors, Dataset, ConfidenceGrid, lines(2).Groups(groupIndex))
+                        LinePlotBuilder.FillCurveSeries(group, Parms.NumSurvivors, Dataset, Matrix1, ProbabilityMatrix, ErrorMatrix, lines(1).Groups(groupIndex))
+                        LinePlotBuilder.FillSurvivorSeries(kind, group, Parms.NumSurvivors, Dataset, ConfidenceGrid, lines(2).Groups(groupIndex))
                 End Select
                 ' _groupNames is indexed from 1, the same as the groups, so it needs at least
                 ' LastRow + 1 entries.
