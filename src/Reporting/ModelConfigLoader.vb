@@ -7,16 +7,16 @@ Partial Module ModelConfigLoader
         Dim varId As Integer
         Dim term As String
         ' With zero covariates the result is empty, without even the header.
-        If model.Data.COV.NumCovVars = 0 Then
+        If model.Data.Mdl.COV.NumCovVars = 0 Then
             result = ""
         Else
             result = "Values of Covariates to be used: " & vbCrLf & vbCrLf
-            For index = 1 To model.Data.COV.NumCovVars
-                varId = model.Data.COV.CovVarId(
+            For index = 1 To model.Data.Mdl.COV.NumCovVars
+                varId = model.Data.Mdl.COV.CovVarId(
                     index)
-                term = model.Data.Vars(
+                term = model.Data.Mdl.Vars(
                     varId).VarNameLabel & " = " & ListSamples.FormatNumberValue(
-                        model.Data.COV.Value(row, index),
+                        model.Data.Mdl.COV.Value(row, index),
                         model.Formats(8))
                 ' The first term takes no separator, so two covariates read "A = 1, B = 2" with no
                 ' leading or trailing comma.
