@@ -17,5 +17,14 @@ Partial Module AxisHelper
         Return True
     End Function
 
+    ''' <summary>
+    ''' The group whose format a numbered object takes: its own number while there are enough
+    ''' groups, else counted round again from group 1 (group 7 of 5 takes group 2).
+    ''' </summary>
+    Friend Function GroupNum(ByVal groupIndex As Integer, ByVal numGroups As Integer) As Integer
+        If numGroups <= 0 Or groupIndex <= numGroups Then Return groupIndex
+        Return ((groupIndex - 1) Mod numGroups) + 1
+    End Function
+
 End Module
 End Namespace

@@ -6,7 +6,7 @@ Namespace Reporting
             With Reg
                 .Notes = Math.Abs(P(14).V(0))
                 If P(7).V(0) <> 0 And P(27).V(0) <> 2 Then
-                    .NRandTest = CInt(ToDouble1(P(106).V(0)))
+                    .NRandTest = CInt(ToDouble2(P(106).V(0)))
                 Else
                     .NRandTest = 0
                 End If
