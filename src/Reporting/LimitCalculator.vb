@@ -1,5 +1,3 @@
-Option Strict Off
-Option Explicit On
 Namespace Reporting
 ''' <summary>
 ''' Control limits of one point of an attribute chart (proportion and count charts), whose
