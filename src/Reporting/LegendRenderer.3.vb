@@ -47,7 +47,7 @@ Namespace Reporting
                 FiveNum(g).OuterFencePcnt = ViolinPlot.Box.PcntOuterFence
             Next
 
-            Call LoadBoxPlot(ViolinPlot.Box, AxisValue, AxisGroup, AxisGroup1, FiveNum, ViolinPlot.PTile, ViolinPlot.ErrBar)
+            Call LegendDrawing.ComputeBoxPlotStatistics(ViolinPlot.Box, AxisValue, AxisGroup, AxisGroup1, FiveNum, ViolinPlot.PTile, ViolinPlot.ErrBar)
 
         End Sub
 

@@ -86,7 +86,7 @@ Module PageLayouts4
             Dim list4 As String = "IStandardDeviation"
             ' With the names above the string reads MSE, EStandardError, IStandardDeviation,
             ' IStandardDeviation, with Separators.ListItem between each pair.
-            Dim list As String = list1 & Separators.ListItem & list2 & Separators.ListItem & list3 & Separators.ListItem & list4
+            Dim list As String = list1 & Values.PrimaryText & list2 & Values.PrimaryText & list3 & Values.PrimaryText & list4
             ' The joined names are appended to "MSEReports" to form this item's name. Editing
             ' list1 to list4 therefore changes the name as well as the entries.
             items(7) = layout.BuildNumericLine(ZENDEZO.Enums._ButtonType.List_1, "MSEReports" & layout.JoinColumnNames(list, ""), 0, 182, 695, 200, 0, 0, "", 0, 0, 0)
