@@ -93,7 +93,7 @@ Partial Module ForestPlotRenderer
                 ' DataLimits splits its own text on LocalizedTextThirtyTwo, so its whole string
                 ' must arrive as one outer field. Any outer separator inside it would shift every
                 ' later field.
-                K += 1 : DataLimits.AddFromClient(AR(K))
+                K += 1 : DataLimits.Load(AR(K))
 
                 K += 1 : OtherActive = CInt(NumberParser2.ParseNumericText(AR(K)))
                 ' OtherLabel, OtherValue and AverageLabel are stored as raw text. They must not
@@ -185,7 +185,7 @@ Partial Module ForestPlotRenderer
             ' with NumberParser2.
             Serialize &= Sep & Xfactor.ToString
             Serialize &= Sep & Yfactor.ToString
-            Serialize &= Sep & DataLimits.GetToClient()
+            Serialize &= Sep & DataLimits.Serialize()
 
             Serialize &= Sep & OtherActive.ToString
             Serialize &= Sep & OtherLabel
