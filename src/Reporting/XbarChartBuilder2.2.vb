@@ -513,7 +513,7 @@ Partial Friend NotInheritable Class XbarChartBuilder2
       Call WriteSubgroupRows()
       If Len(_errorMessage) > 0 Then GoTo Errorexit
 
-      Call XbarPlot()
+      Call ShowPlotIfRequested()
       Call CreateTables()
 
       Call ProcDataHelpers.WriteReportHeader(_panelForm, _heInput, "")
