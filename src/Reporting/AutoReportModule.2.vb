@@ -10,7 +10,7 @@ Partial Module AutoReportModule
 
                 ' Index 0 and any index above MaxProcedureCount fall back to Portrait.
                 If index <> 0 And index <= GlobalSettings.MaxProcedureCount Then
-                    GlobalSettings.CurrentTemplateStyle = GlobalSettings.ProcedureEntries(index).PageOrientation
+                    GlobalSettings.CurrentTemplateStyle = GlobalSettings.ProcedureEntries(index).ColorProfile
                 Else
                     GlobalSettings.CurrentTemplateStyle = Orientation2.Portrait
                 End If
@@ -130,7 +130,7 @@ Partial Module AutoReportModule
         End Select
 
         ' The trial size replaces any template size chosen above.
-        If GlobalSettings.CurrentProjectInfo.LicenseMode = Licensing.myLicense.Test Then
+        If GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test Then
             If GlobalSettings.MaxFontCount = 1 Then GetDefaultFontSize = 6.85
         End If
 
@@ -139,7 +139,7 @@ Partial Module AutoReportModule
 
     Sub AdjustIndentForTrial(ByRef indent As Single)
 
-        If GlobalSettings.CurrentProjectInfo.LicenseMode = Licensing.myLicense.Test Then
+        If GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test Then
             ' This adds the same offset that ApplyLayoutMode case 4 uses as its left indent.
             If GlobalSettings.MaxFontCount = 1 Then indent = indent + ChartHelpers.DaysToMinutes(0.1875)
         End If
@@ -151,7 +151,7 @@ Partial Module AutoReportModule
     Sub ApplyLayoutMode(ByVal mode As Integer, Optional index As Integer = 0)
 
         ' Every mode does nothing unless the license mode is Test.
-        If GlobalSettings.CurrentProjectInfo.LicenseMode = Licensing.myLicense.Test Then
+        If GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test Then
             If GlobalSettings.MaxFontCount = 1 Then
                 Select Case mode
 
@@ -162,7 +162,7 @@ Partial Module AutoReportModule
                         GlobalSettings.MinFontCount = GlobalSettings.CurrentTextLine.Font.Size
                         ' This index reads ProcedureEntries directly, with no range check like the
                         ' one in ApplySectionState.
-                        If GlobalSettings.ProcedureEntries(index).PageOrientation = Orientation2.Portrait Then
+                        If GlobalSettings.ProcedureEntries(index).ColorProfile = Orientation2.Portrait Then
                             GlobalSettings.CurrentTextLine.Font.Size = 9
                         Else
                             GlobalSettings.CurrentTextLine.Font.Size = 7

@@ -55,7 +55,7 @@ Partial Module AutoReportModule
                 Case LineFit.EndIndent
                     fit = LineFit.[End]
             End Select
-        ElseIf GlobalSettings.CurrentProjectInfo.LicenseMode = Licensing.myLicense.Test AndAlso GlobalSettings.MaxFontCount = 1 Then
+        ElseIf GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test AndAlso GlobalSettings.MaxFontCount = 1 Then
             ' Only a nonzero lineWidth is shortened, by 0.09375 (3/32).
             lineWidth -= 0.09375
         End If

@@ -69,7 +69,7 @@ Partial Module AutoReportModule
             leftHeader = ""
             rightHeader = ""
             If GlobalSettings.BottomMarginValue <> 0 Then
-                leftHeader = GlobalSettings.OutputFilePath & StringTable.ReadString(529467) & GlobalSettings.CurrentProjectInfo.VersionText
+                leftHeader = GlobalSettings.OutputFilePath & StringTable.ReadString(529467) & GlobalSettings.CurrentProjectInfo.ProductVersion
                 hasHeader = True
             End If
             If GlobalSettings.TopMarginValue <> 0 Then
@@ -99,7 +99,7 @@ Partial Module AutoReportModule
             ' Anchored is remembered so that a closing blank line is written only if the trial
             ' notice, subtitles or title lines moved it.
             startLine = GlobalSettings.CurrentSheetFormat.Anchored
-            If GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Trial Then
+            If GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Trial Then
                 SetSectionValues(StringTable.ReadString(529487), 0, he)
                 SetSectionValues(StringTable.ReadString(529576) & CStr(GlobalSettings.CurrentProjectInfo.TrialDaysLeft) & StringTable.ReadString(529597) & DateTime.FromOADate(GlobalSettings.CurrentProjectInfo.ExpirationDate).ToShortDateString() & StringTable.ReadString(529692), 0, he)
                 WriteBlankLine(he)

@@ -301,7 +301,7 @@ Partial Module AutoReportModule
 
         ' With a test license and MaxFontCount = 1, the title is still written but gets no
         ' bookmark or outline entry.
-        If GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test And GlobalSettings.MaxFontCount = 1 Then
+        If GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test And GlobalSettings.MaxFontCount = 1 Then
             Exit Sub
         End If
 

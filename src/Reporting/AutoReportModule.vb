@@ -508,7 +508,7 @@ Partial Module AutoReportModule
 
         End With
 
-        If Not (GlobalSettings.CurrentProjectInfo.IsRegistered Or GlobalSettings.CurrentProjectInfo.LicenseKind = Licensing.myLicense.Trial) Then
+        If Not (GlobalSettings.CurrentProjectInfo.IsActive Or GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Trial) Then
 
             ErrorCodes.ShowLicenseMessage(StringTable.ReadString(529388), GlobalSettings.CurrentProjectInfo)
 

@@ -5,7 +5,7 @@ Partial Friend Module ComplianceUpdater
 
     Friend Async Function RunComplianceCheckAsync() As Task
         Await LoadComplianceDataAsync()
-        Select Case GlobalSettings.CurrentProjectInfo.Compliance.DataKind
+        Select Case GlobalSettings.CurrentProjectInfo.Edition.DataKind
             ' No window refresh or registration prompt for these, but the expiry check below still
             ' runs.
             Case ComplianceKind.NotChecked, ComplianceKind.Failed
@@ -41,9 +41,9 @@ Partial Friend Module ComplianceUpdater
             Dim fileText As String = Await reader.ReadToEndAsync()
             reader.Dispose()
             ParseComplianceText(fileText, GlobalSettings.CurrentProjectInfo)
-            GlobalSettings.CurrentProjectInfo.Compliance.IsLoaded = True
+            GlobalSettings.CurrentProjectInfo.Edition.IsLoaded = True
         Catch ex As Exception
-            GlobalSettings.CurrentProjectInfo.Compliance.IsLoaded = False
+            GlobalSettings.CurrentProjectInfo.Edition.IsLoaded = False
             WriteComplianceRecord(0, GlobalSettings.CurrentProjectInfo)
         End Try
         ' Runs after both the success and the failure path.

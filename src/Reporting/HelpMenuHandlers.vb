@@ -727,17 +727,17 @@ Namespace Reporting
             Select Case enumMenu
                 Case SubmenuKind.None
                     ' Top-level pages are numbered from 1 to PageCount - 1.
-                    vMaxChild = GlobalSettings.CurrentPanelState.PageCount - 1 'for indexing
+                    vMaxChild = GlobalSettings.CurrentPanelState.Count 'for indexing
                     sChildString = ""
                 Case SubmenuKind.[Single]
-                    vMaxChild = GlobalSettings.CurrentPanelState.Pages(CInt(sTemp(1))).ChildCount
-                    sChildString = GlobalSettings.CurrentPanelState.Pages(CInt(sTemp(1))).ChildList
+                    vMaxChild = GlobalSettings.CurrentPanelState.Nodes(CInt(sTemp(1))).Depth
+                    sChildString = GlobalSettings.CurrentPanelState.Nodes(CInt(sTemp(1))).Destination
                 Case SubmenuKind.[Double]
-                    vMaxChild = GlobalSettings.CurrentPanelState.Pages(CInt(sTemp(1))).Children(CInt(sTemp(2))).SubCount
-                    sChildString = GlobalSettings.CurrentPanelState.Pages(CInt(sTemp(1))).Children(CInt(sTemp(2))).SubList
+                    vMaxChild = GlobalSettings.CurrentPanelState.Nodes(CInt(sTemp(1))).Sections(CInt(sTemp(2))).Level
+                    sChildString = GlobalSettings.CurrentPanelState.Nodes(CInt(sTemp(1))).Sections(CInt(sTemp(2))).Target
                 Case SubmenuKind.Triple
                     vMaxChild = 0
-                    sChildString = GlobalSettings.CurrentPanelState.Pages(CInt(sTemp(1))).Children(CInt(sTemp(2))).SubChildren(CInt(sTemp(3))).SubList
+                    sChildString = GlobalSettings.CurrentPanelState.Nodes(CInt(sTemp(1))).Sections(CInt(sTemp(2))).Items(CInt(sTemp(3))).Target
             End Select
 
             ' A count of zero means the children are procedures. Their count then comes from the
@@ -756,14 +756,14 @@ Namespace Reporting
             For vIndex = 1 To vMaxChild 'index of string name of menu item
                 Select Case enumMenu
                     Case SubmenuKind.None
-                        sMenuItemText(vIndex) = GlobalSettings.CurrentPanelState.Pages(vIndex).Title
+                        sMenuItemText(vIndex) = GlobalSettings.CurrentPanelState.Nodes(vIndex).Title
                         sMenuItemNames(vIndex) = vIndex
-                        bParentShow(vIndex) = GlobalSettings.CurrentPanelState.Pages(vIndex).HasSeparator
+                        bParentShow(vIndex) = GlobalSettings.CurrentPanelState.Nodes(vIndex).IsExpanded
                         bParentMenuItem(vIndex) = True
                     Case SubmenuKind.[Single]
-                        If GlobalSettings.CurrentPanelState.Pages(CInt(sTemp(1))).ChildCount > 0 Then
-                            sMenuItemText(vIndex) = GlobalSettings.CurrentPanelState.Pages(CInt(sTemp(1))).Children(vIndex).Title
-                            bParentShow(vIndex) = GlobalSettings.CurrentPanelState.Pages(CInt(sTemp(1))).Children(vIndex).HasSeparator
+                        If GlobalSettings.CurrentPanelState.Nodes(CInt(sTemp(1))).Depth > 0 Then
+                            sMenuItemText(vIndex) = GlobalSettings.CurrentPanelState.Nodes(CInt(sTemp(1))).Sections(vIndex).Title
+                            bParentShow(vIndex) = GlobalSettings.CurrentPanelState.Nodes(CInt(sTemp(1))).Sections(vIndex).IsExpanded
                             sMenuItemNames(vIndex) = sTemp(1) & "|" & vIndex
                             bParentMenuItem(vIndex) = True
                         Else
@@ -780,9 +780,9 @@ Namespace Reporting
                             End If
                         End If
                     Case SubmenuKind.[Double]
-                        If GlobalSettings.CurrentPanelState.Pages(CInt(sTemp(1))).Children(CInt(sTemp(2))).SubCount > 0 Then
-                            sMenuItemText(vIndex) = GlobalSettings.CurrentPanelState.Pages(CInt(sTemp(1))).Children(CInt(sTemp(2))).SubChildren(vIndex).Title
-                            bParentShow(vIndex) = GlobalSettings.CurrentPanelState.Pages(CInt(sTemp(1))).Children(CInt(sTemp(2))).SubChildren(vIndex).HasSeparator
+                        If GlobalSettings.CurrentPanelState.Nodes(CInt(sTemp(1))).Sections(CInt(sTemp(2))).Level > 0 Then
+                            sMenuItemText(vIndex) = GlobalSettings.CurrentPanelState.Nodes(CInt(sTemp(1))).Sections(CInt(sTemp(2))).Items(vIndex).Title
+                            bParentShow(vIndex) = GlobalSettings.CurrentPanelState.Nodes(CInt(sTemp(1))).Sections(CInt(sTemp(2))).Items(vIndex).IsExpanded
                             sMenuItemNames(vIndex) = sTemp(1) & "|" & sTemp(2) & "|" & vIndex
                             bParentMenuItem(vIndex) = True
                         Else

@@ -21,7 +21,7 @@ Friend Module LicenseNotice
             Dim RegistryImportBeforeDate As Integer = ImageFactory.VersionToNumber(ImageFactory.ReadValue(ImageFactory.GridArea.Default2, StringTable.ReadString(184315), StringTable.ReadString(1719984), StringTable.ReadString(5922), 500))
 
             ' Leaving here skips the write-back below, so nothing is stored without a version.
-            If GlobalSettings.CurrentProjectInfo.VersionText = "" Then
+            If GlobalSettings.CurrentProjectInfo.ProductVersion = "" Then
                 Return False
             End If
 
@@ -46,7 +46,7 @@ Friend Module LicenseNotice
                     ' reminder clock restarts today. A first run or an upgrade therefore waits the
                     ' full 182 days.
                     If RegistryImportAfterDate = 0 Or _
-                        RegistryImportBeforeDate < ImageFactory.VersionToNumber(GlobalSettings.CurrentProjectInfo.VersionText) Then
+                        RegistryImportBeforeDate < ImageFactory.VersionToNumber(GlobalSettings.CurrentProjectInfo.ProductVersion) Then
 
                         CloseApplication = True
                         RegistryImportAfterDate = TodaySerial
@@ -119,7 +119,7 @@ Friend Module LicenseNotice
 
 
             ImageFactory.WriteValue(ImageFactory.GridArea.Default2, StringTable.ReadString(184315), StringTable.ReadString(1719945), CStr(TodaySerial), True)
-            ImageFactory.WriteValue(ImageFactory.GridArea.Default2, StringTable.ReadString(184315), StringTable.ReadString(1719984), GlobalSettings.CurrentProjectInfo.VersionText, False)
+            ImageFactory.WriteValue(ImageFactory.GridArea.Default2, StringTable.ReadString(184315), StringTable.ReadString(1719984), GlobalSettings.CurrentProjectInfo.ProductVersion, False)
 
 
         End If
@@ -131,8 +131,8 @@ Friend Module LicenseNotice
     Private Sub ReplacePlaceholders(ByRef Line As String, ByVal DateStr As String, ByVal TimeStr As String, ByVal Month As String, ByVal Day As String, ByVal Year As String)
 
         Line = Replace(Line, StringTable.ReadString(1423450), GlobalSettings.OutputFilePath)
-        Line = Replace(Line, StringTable.ReadString(1720029), GlobalSettings.CurrentProjectInfo.VersionText)
-        Line = Replace(Line, StringTable.ReadString(1720048), Date.FromOADate(GlobalSettings.CurrentProjectInfo.ReleaseDateSerial).ToShortDateString)
+        Line = Replace(Line, StringTable.ReadString(1720029), GlobalSettings.CurrentProjectInfo.ProductVersion)
+        Line = Replace(Line, StringTable.ReadString(1720048), Date.FromOADate(GlobalSettings.CurrentProjectInfo.Amount).ToShortDateString)
         Line = Replace(Line, StringTable.ReadString(1720061), DateStr)
         Line = Replace(Line, StringTable.ReadString(1720078), TimeStr)
 
@@ -177,7 +177,7 @@ Friend Module LicenseNotice
             If ChangeDate = 0 Then
                 GlobalSettings.UpgradeMessageDontNotifyValue = DateAsDouble
             Else
-                GlobalSettings.UpgradeMessageDontNotifyValue = ImageFactory.VersionToNumber(GlobalSettings.CurrentProjectInfo.VersionText)
+                GlobalSettings.UpgradeMessageDontNotifyValue = ImageFactory.VersionToNumber(GlobalSettings.CurrentProjectInfo.ProductVersion)
             End If
 
             ' The value is stored so the choice survives a restart.
@@ -248,7 +248,7 @@ Friend Module LicenseNotice
 
         Dim Caption As String = StringTable.ReadString(1720385)
 
-        Dim Msg As String = StringTable.ReadString(1720422) & GlobalSettings.SourceFilePath & StringTable.ReadString(1720584) & GlobalSettings.CurrentProjectInfo.VersionText & StringTable.ReadString(1720623) & Date.FromOADate(GlobalSettings.CurrentProjectInfo.ReleaseDateSerial).ToShortDateString & StringTable.ReadString(1720646)
+        Dim Msg As String = StringTable.ReadString(1720422) & GlobalSettings.SourceFilePath & StringTable.ReadString(1720584) & GlobalSettings.CurrentProjectInfo.ProductVersion & StringTable.ReadString(1720623) & Date.FromOADate(GlobalSettings.CurrentProjectInfo.Amount).ToShortDateString & StringTable.ReadString(1720646)
 
         Msg &= StringTable.ReadString(1720653)
         Msg &= StringTable.ReadString(1720889)

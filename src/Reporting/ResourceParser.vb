@@ -116,7 +116,7 @@ Module ResourceParser
 
     Public Sub LoadTextEntries()
 
-        If GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test Then
+        If GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test Then
 
             Dim h() As String
             Dim s As String
@@ -173,7 +173,7 @@ Module ResourceParser
 
     Public Sub LoadTextEntriesWithSuffix()
 
-        If GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test Then
+        If GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test Then
 
             Dim h() As String
             Dim s As String

@@ -66,16 +66,16 @@ Public NotInheritable Class AboutFrm
 
     Private Sub LabelAboutUpdate()
         LabelAppName.Text = GlobalSettings.OutputFilePath & " " & GlobalSettings.CurrentProjectInfo.kMainProgramBuildName
-        LabelVersion.Text = GlobalSettings.CurrentProjectInfo.kMainProgramVersionText
-        LabelUserName.Text = GlobalSettings.CurrentProjectInfo.UsersName
-        LabelUserCompany.Text = GlobalSettings.CurrentProjectInfo.UsersCompanyName
+        LabelVersion.Text = GlobalSettings.CurrentProjectInfo.ProductVersion
+        LabelUserName.Text = GlobalSettings.CurrentProjectInfo.OwnerName
+        LabelUserCompany.Text = GlobalSettings.CurrentProjectInfo.OwnerCompany
         ' The release date is stored as an OLE Automation date, so 0 becomes 30 Dec 1899 and 1.5
         ' becomes noon on 31 Dec 1899.
-        LabelReleaseDate.Text = Date.FromOADate(GlobalSettings.CurrentProjectInfo.kMainProgramReleaseDate).ToShortDateString
+        LabelReleaseDate.Text = Date.FromOADate(GlobalSettings.CurrentProjectInfo.Amount).ToShortDateString
         LabelWindowsVersion.Text = GlobalSettings.CurrentLicenseState.RegistrationCode
 
         ButtonPurchaseInfo.Visible = Not GlobalSettings.CurrentProjectInfo.IsTestLabLicense
-        Select Case GlobalSettings.CurrentProjectInfo.MyLicenseStatus
+        Select Case GlobalSettings.CurrentProjectInfo.License
             Case Licensing.myLicense.Trial, Licensing.myLicense.Trial_Expired30, Licensing.myLicense.Trial_ExpiredDate, Licensing.myLicense.NoLicenseKey
                 LabelLicensedTo.Text = "Trial License Expires"
                 ' Adds the trial expiry to the label text that was just set.

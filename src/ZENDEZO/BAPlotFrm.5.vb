@@ -61,7 +61,7 @@ Partial Public NotInheritable Class BAPlotFrm
         ChartHelpers.ApplyPictureDisplayMode(GlobalSettings.ShowLegend, PictureBox78, 0)
         CurveFitting.AddVideoMenuItems(OptionsPanel, OrangeButton, MenuItem68)
 
-        Button66.Visible = (GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test)
+        Button66.Visible = (GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test)
 
         If _plotInType.SpInParms.ShowNoInt = 0 Then CheckBox06.Visible = False
 

@@ -18,7 +18,7 @@ Partial Public NotInheritable Class BarChart3DFrm
         BoxPlotData.SPL.Formtype = FormType
 
         ' The action button is shown only under the Test license type.
-        ActionButton.Visible = (GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test)
+        ActionButton.Visible = (GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test)
 
         RangeSolver.ShowWaitCursor()
         GetChartCheckBox().Checked = GlobalSettings.ShowYAxis

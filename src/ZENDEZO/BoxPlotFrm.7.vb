@@ -13,7 +13,7 @@ Partial Public NotInheritable Class BoxPlotFrm
         ' update.
         _errBarPhase = 1
 
-        ButtonControl3.Visible = GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test
+        ButtonControl3.Visible = GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test
 
         CurrentDataInputType = InputData.SPL.ProcDataInputType
 

@@ -9,7 +9,7 @@ Partial Public NotInheritable Class CFPlotFrm
 		' redraw starts.
 		_isLoading = 1
 		_plotInput.ScatterParms.Formtype = CType(_dialogMode, Enums._FormType)
-		ButtonNC1.Visible = (GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test)
+		ButtonNC1.Visible = (GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test)
 		System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
 		OptionCheckBox4.Checked = GlobalSettings.ShowLegend
 		ChartHelpers.ApplyPictureDisplayMode(GlobalSettings.ShowLegend, ImageBox1, 0)

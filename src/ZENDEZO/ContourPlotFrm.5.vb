@@ -28,7 +28,7 @@ Partial Public NotInheritable Class ContourPlotFrm
 
         Cursor.Current = Cursors.WaitCursor
 
-        Button34.Visible = GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test
+        Button34.Visible = GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test
 
         ContoursCheckBox.Checked = GlobalSettings.ShowLegend
 

@@ -23,7 +23,7 @@ Partial Public NotInheritable Class DblDendroFrm
 
         OptionCheckBox.Checked = GlobalSettings.ShowLegend
         ' The button shows only under a Test licence.
-        ButtonNc14.Visible = (GlobalSettings.CurrentProjectInfo.LicenseWhat = Licensing.myLicense.Test)
+        ButtonNc14.Visible = (GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test)
         Dim ShowChecked As Boolean = GlobalSettings.ShowLegend
         Dim previewPicture As PictureBox = PreviewPictureBox
         ChartHelpers.ApplyPictureDisplayMode(ShowChecked, previewPicture, 0)

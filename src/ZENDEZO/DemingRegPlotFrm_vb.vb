@@ -122,7 +122,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                                    MenuItem1)
 
     Button3.Visible = _
-      GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test
+      GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test
 
     If _plotInput.SPL.ShowNoInt = 0 Then
       CheckBoxNC1.Visible = False

@@ -76,7 +76,7 @@ Partial Public NotInheritable Class DendroFrm
         tbLegend.Checked = GlobalSettings.ShowLegend
 
         ' The run button is shown only when the licence status is Test.
-        RunButton.Visible = GlobalSettings.CurrentProjectInfo.LicenseStatus = Licensing.myLicense.Test
+        RunButton.Visible = GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test
 
         ChartHelpers.ApplyPictureDisplayMode(GlobalSettings.ShowLegend, picLegend, 0)
 

@@ -234,7 +234,7 @@ Namespace ZENDEZO
             _loadingState = 1
 
             ' ActionButton is shown only in the Test license mode.
-            ActionButton.Visible = GlobalSettings.CurrentProjectInfo.LicenseMode = Licensing.myLicense.Test
+            ActionButton.Visible = GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test
             PlotInput.SPL.Formtype = FormKind
 
             Cursor.Current = Cursors.WaitCursor

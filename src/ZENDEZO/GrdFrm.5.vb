@@ -128,7 +128,7 @@ Partial Public NotInheritable Class GrdFrm
 				End Select
 			ElseIf GetTextBox().Focused Then
 				If keyData = Keys.Enter Then
-					If GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test Then
+					If GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test Then
 						ClickMenuItem.PerformClick()
 						Return True
 					End If
@@ -210,9 +210,9 @@ Partial Public NotInheritable Class GrdFrm
 		Dim MenuName As String
 
 		If GlobalSettings.CurrentProjectInfo.LicenseExists Then
-			MenuName = Trim(StringTable.ReadString(418998) & GlobalSettings.CurrentProjectInfo.VersionText)
+			MenuName = Trim(StringTable.ReadString(418998) & GlobalSettings.CurrentProjectInfo.ProductVersion)
 		Else
-			MenuName = Trim(GlobalSettings.OutputFilePath & StringTable.ReadString(419019) & GlobalSettings.CurrentProjectInfo.VersionText)
+			MenuName = Trim(GlobalSettings.OutputFilePath & StringTable.ReadString(419019) & GlobalSettings.CurrentProjectInfo.ProductVersion)
 		End If
 
 		If GlobalSettings.CurrentFileInfoType.Type = Values._FileList.RENLEVO_8 Then

@@ -92,15 +92,15 @@ Partial Public NotInheritable Class GrdFrm
 		Next Ctl
 
 		' These two items are shown only under the Test licence kind.
-		ClickMenuItem.Visible = GlobalSettings.CurrentProjectInfo.LicenseKind = Licensing.myLicense.Test
+		ClickMenuItem.Visible = GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test
 
-		GetTextBox().Visible = GlobalSettings.CurrentProjectInfo.LicenseKind = Licensing.myLicense.Test
+		GetTextBox().Visible = GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test
 
 		GetMenuItem11().Visible = GlobalSettings.IsTitleVisible
 		' Purchase and video items are hidden once the project is licensed.
-		Menu_Help_PurchaseInfo.Visible = Not GlobalSettings.CurrentProjectInfo.IsLicensed
-		Menu_Help_DemoVideo.Visible = Not GlobalSettings.CurrentProjectInfo.IsLicensed
-		Menu_Help_FeaturesVideo.Visible = Not GlobalSettings.CurrentProjectInfo.IsLicensed
+		Menu_Help_PurchaseInfo.Visible = Not GlobalSettings.CurrentProjectInfo.IsActive
+		Menu_Help_DemoVideo.Visible = Not GlobalSettings.CurrentProjectInfo.IsActive
+		Menu_Help_FeaturesVideo.Visible = Not GlobalSettings.CurrentProjectInfo.IsActive
 
 	End Sub
 

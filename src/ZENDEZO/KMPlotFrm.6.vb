@@ -11,7 +11,7 @@ Partial Public NotInheritable Class KMPlotFrm
         PlotInput.SPL.Formtype = FormType
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
         AutoScaleCheckBox.Checked = GlobalSettings.ShowLegend
-        ButtonSlot31.Visible = (GlobalSettings.CurrentProjectInfo.LicenseKind = Licensing.myLicense.Test)
+        ButtonSlot31.Visible = (GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test)
         ChartHelpers.ApplyPictureDisplayMode(GlobalSettings.ShowLegend, PlotPictureBox, 0)
         CurveFitting.AddVideoMenuItems(OptionsPanel, RunButton, HelpMenuItem)
         UpdateControlVisibility()

@@ -27,7 +27,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
         InStructure.SPL.Formtype = FormKind
 
         ' This button is shown only under a Test license.
-        buttonNc1.Visible = Reporting.GlobalSettings.CurrentProjectInfo.LicenseKind = Reporting.Licensing.myLicense.Test
+        buttonNc1.Visible = Reporting.GlobalSettings.CurrentProjectInfo.License = Reporting.Licensing.myLicense.Test
         GetTabControl.TabPages.Remove(tabPage15)
         GetTabControl.TabPages.Remove(TabPage26)
 

@@ -113,9 +113,9 @@ Partial Public NotInheritable Class OutputFrm
         Reporting.HelpMenuHandlers.AttachMenuHandlers(Me)
 
 
-        Menu_Help_PurchaseInfo.Visible = Not Reporting.GlobalSettings.CurrentProjectInfo.modeCommandSimple
-        Menu_Help_DemoVideo.Visible = Not Reporting.GlobalSettings.CurrentProjectInfo.modeCommandSimple
-        Menu_Help_FeaturesVideo.Visible = Not Reporting.GlobalSettings.CurrentProjectInfo.modeCommandSimple
+        Menu_Help_PurchaseInfo.Visible = Not Reporting.GlobalSettings.CurrentProjectInfo.IsActive
+        Menu_Help_DemoVideo.Visible = Not Reporting.GlobalSettings.CurrentProjectInfo.IsActive
+        Menu_Help_FeaturesVideo.Visible = Not Reporting.GlobalSettings.CurrentProjectInfo.IsActive
 
         If _currentMode = Reporting.ImageFactory.OutputKind.Gallery Then
             Me.Menu_Window_OutputGallery.Visible = False

@@ -49,7 +49,7 @@ Partial Public NotInheritable Class OutputFrm
         End If
 
         ' The purchase button shows only while the project is unlicensed.
-        FourthButton.Visible = Not GlobalSettings.CurrentProjectInfo.IsLicensed
+        FourthButton.Visible = Not GlobalSettings.CurrentProjectInfo.IsActive
 
         ' actions depending on whether there is gallery open
         If _currentMode = ImageFactory.OutputKind.Gallery Then

@@ -510,7 +510,7 @@ Partial Public Class PanelFrm
 						RTypeC.Color = Nothing
 						Call AutoReportModule.ApplyTabsToParagraph(TitleRuler, RTypeC)
 
-					ElseIf GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test Then
+					ElseIf GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test Then
 						Call AutoReportModule.SetValues(Replace(.Label(iSet), StringTable.ReadString(244243), ""), 0, .Value(iSet), 0, RTypeC)
 					Else
 						Call AutoReportModule.SetValues(.Label(iSet), 0, .Value(iSet), 0, RTypeC)

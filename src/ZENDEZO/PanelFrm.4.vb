@@ -56,7 +56,7 @@ Partial Public NotInheritable Class PanelFrm
 		SetSplitPanelState(CBool(ImageFactory.ReadWindowSetting(ImageFactory.GridArea.FormSettings, Me.Name, "Panel2Collapsed", CStr(True), 500)))
 
 		ImageFactory.RestoreFormSize(Me, 1130, 886, 830, 530, "")
-		If GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test Then
+		If GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test Then
 			CheckBox_Documentation.Checked = GlobalSettings.MaxFontCount = 1
 		End If
 

@@ -23,7 +23,7 @@ Partial Public NotInheritable Class PanelFrm
         ' Or evaluates both sides. Only a licensed project or one in the plain Trial state may
         ' run. Every other licence state, including the expired ones, goes to the registration
         ' branch.
-        If GlobalSettings.CurrentProjectInfo.IsLicensed Or GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Trial Then
+        If GlobalSettings.CurrentProjectInfo.IsActive Or GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Trial Then
             If Not StopFlag Then 'make sure another procedure is not currently running
                 ' This exit happens before StopFlag is raised and before any guide, menu or output
                 ' state changes, so nothing has to be undone.
@@ -1160,15 +1160,15 @@ RepeatProcedure:
                     ' for values outside its range. The message text and caption are built from
                     ' string table entries around the source file path.
                     MessageBox.Show(StringTable.ReadString(291709) & GlobalSettings.SourceFilePath & StringTable.ReadString(291720) &
-                                    DateTime.FromOADate(GlobalSettings.CurrentProjectInfo.ExpireDate).ToShortDateString() & StringTable.ReadString(201514), GlobalSettings.SourceFilePath &
+                                    DateTime.FromOADate(GlobalSettings.CurrentProjectInfo.ExpirationDate).ToShortDateString() & StringTable.ReadString(201514), GlobalSettings.SourceFilePath &
                                     StringTable.ReadString(291761), MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Case Licensing.myLicense.Licensed_ExpiredStudent
                     MessageBox.Show(StringTable.ReadString(291709) & GlobalSettings.SourceFilePath & StringTable.ReadString(291814) &
-                                    DateTime.FromOADate(GlobalSettings.CurrentProjectInfo.ExpireDate).ToShortDateString() & StringTable.ReadString(201514), GlobalSettings.SourceFilePath &
+                                    DateTime.FromOADate(GlobalSettings.CurrentProjectInfo.ExpirationDate).ToShortDateString() & StringTable.ReadString(201514), GlobalSettings.SourceFilePath &
                                     StringTable.ReadString(291761), MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Case Licensing.myLicense.Licensed_ExpiredStudentLab
                     MessageBox.Show(StringTable.ReadString(291709) & GlobalSettings.SourceFilePath & StringTable.ReadString(291871) &
-                                    DateTime.FromOADate(GlobalSettings.CurrentProjectInfo.ExpireDate).ToShortDateString() & StringTable.ReadString(201514), GlobalSettings.SourceFilePath &
+                                    DateTime.FromOADate(GlobalSettings.CurrentProjectInfo.ExpirationDate).ToShortDateString() & StringTable.ReadString(201514), GlobalSettings.SourceFilePath &
                                     StringTable.ReadString(291761), MessageBoxButtons.OK, MessageBoxIcon.Information)
                 ' This message shows LastOpenedIndex as text in place of an expiry date.
                 Case Licensing.myLicense.Trial_Expired30

@@ -202,9 +202,9 @@ Partial Public NotInheritable Class PanelFrm
             AddHandler item.Click, AddressOf HelpMenuHandlers.OnHelpMenuItemClick
         Next
 
-        Menu_Help_PurchaseInfo.Visible = Not GlobalSettings.CurrentProjectInfo.IsLicensed
-        Menu_Help_DemoVideo.Visible = Not GlobalSettings.CurrentProjectInfo.IsLicensed
-        Menu_Help_FeaturesVideo.Visible = Not GlobalSettings.CurrentProjectInfo.IsLicensed
+        Menu_Help_PurchaseInfo.Visible = Not GlobalSettings.CurrentProjectInfo.IsActive
+        Menu_Help_DemoVideo.Visible = Not GlobalSettings.CurrentProjectInfo.IsActive
+        Menu_Help_FeaturesVideo.Visible = Not GlobalSettings.CurrentProjectInfo.IsActive
 
         ' The per-procedure video item is hidden when the procedure's Instructions target is the
         ' Home help page.
@@ -214,8 +214,8 @@ Partial Public NotInheritable Class PanelFrm
         MenuItem3.Tag = GlobalSettings.ProcedureEntries(ProcIdNum).Instructions
 
         'Set up Options/Demo/Test menu option
-        ClickMenuItem.Visible = (GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test)
-        DocumentationCheckBox.Visible = (GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test)
+        ClickMenuItem.Visible = (GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test)
+        DocumentationCheckBox.Visible = (GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test)
 
 
     End Sub

@@ -28,7 +28,7 @@ Namespace ZENDEZO
             Cursor.Current = Cursors.WaitCursor
 
 
-            ButtonNc1.Visible = (GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test)
+            ButtonNc1.Visible = (GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test)
 
             OptionCheck.Checked = GlobalSettings.ShowLegend
 

@@ -90,12 +90,12 @@ Partial Public NotInheritable Class PasswordForm
         AddHandler Me.Menu_Help_PASSHomeHelp.Click, AddressOf Me.OnPassHomeHelpClick
 
         ' The file menu is shown only for the Test licence type.
-        Me.FileMenuItem.Visible = (GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test)
+        Me.FileMenuItem.Visible = (GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test)
 
         ' Purchase information and both video items are hidden when running without an installer.
-        Me.Menu_Help_PurchaseInfo.Visible = Not GlobalSettings.CurrentProjectInfo.ExeWithoutInstaller
-        Me.Menu_Help_DemoVideo.Visible = Not GlobalSettings.CurrentProjectInfo.ExeWithoutInstaller
-        Me.Menu_Help_FeaturesVideo.Visible = Not GlobalSettings.CurrentProjectInfo.ExeWithoutInstaller
+        Me.Menu_Help_PurchaseInfo.Visible = Not GlobalSettings.CurrentProjectInfo.IsActive
+        Me.Menu_Help_DemoVideo.Visible = Not GlobalSettings.CurrentProjectInfo.IsActive
+        Me.Menu_Help_FeaturesVideo.Visible = Not GlobalSettings.CurrentProjectInfo.IsActive
     End Sub
     ' ------------------------------------------------------------------------------------------------
     Private Sub OnPassHomeHelpClick(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -189,7 +189,7 @@ Partial Public NotInheritable Class PasswordForm
 
         ' Column 0 holds procedures, columns 1 to Depth the page 1 sections, then three more
         ' columns, e.g. Depth 4 gives NumCols 7 with columns 5, 6 and 7 filled from pages 2 and 3.
-        NumCols = GlobalSettings.CurrentPanelState.Pages(1).Depth + 3
+        NumCols = GlobalSettings.CurrentPanelState.Nodes(1).Depth + 3
 
         ' Rows run 0 to 10000 and row 0 is the column title, so no fill below may produce more
         ' than 10000 items.
@@ -204,7 +204,7 @@ Partial Public NotInheritable Class PasswordForm
 
         Me.FillUniqueSortedItems(0, StringTable.ReadString(302322), ProcList, NumItems, MaxRow, Table)
 
-        With GlobalSettings.CurrentPanelState.Pages(1)
+        With GlobalSettings.CurrentPanelState.Nodes(1)
             For Sect As Integer = 1 To .Depth
                 ' The title is upper-cased before comparing, so this branch is taken only if the
                 ' string table entry is itself upper case.
@@ -257,7 +257,7 @@ Partial Public NotInheritable Class PasswordForm
         End With
 
         Dim ColDest As Integer
-        With GlobalSettings.CurrentPanelState.Pages(2)
+        With GlobalSettings.CurrentPanelState.Nodes(2)
             ColDest = NumCols - 2
             Me.FillUniqueSortedItems(ColDest, StringTable.ReadString(203474), .Destination, NumItems, MaxRow, Table)
         End With
@@ -297,7 +297,7 @@ Partial Public NotInheritable Class PasswordForm
         Next
 
         Dim ColSections As Integer
-        With GlobalSettings.CurrentPanelState.Pages(3)
+        With GlobalSettings.CurrentPanelState.Nodes(3)
             ColSections = NumCols - 1
             Me.FillUniqueSortedItems(ColSections, StringTable.ReadString(201744), .Sections(2).Contents, NumItems, MaxRow, Table)
         End With
@@ -340,7 +340,7 @@ Partial Public NotInheritable Class PasswordForm
         Next
 
         Dim ColLast As Integer
-        With GlobalSettings.CurrentPanelState.Pages(3)
+        With GlobalSettings.CurrentPanelState.Nodes(3)
             ColLast = NumCols
             ' Sections 1 and 3 are joined with the same separator used for the procedure list and
             ' filled as one column.

@@ -230,17 +230,17 @@ Partial Public NotInheritable Class PasswordForm
         ' LoadProcedure receives that number, so the order of this walk must not change.
         Dim J As Integer = 0
 
-        For X3 As Integer = 1 To GlobalSettings.CurrentPanelState.TopSectionCount
-            With GlobalSettings.CurrentPanelState.TopSections(X3)
+        For X3 As Integer = 1 To GlobalSettings.CurrentPanelState.Count
+            With GlobalSettings.CurrentPanelState.Nodes(X3)
                 AddRootNode(CInt(.Level), .Title, NodeTOPParent)
 
                 For X As Integer = 1 To .Depth
 
                     J += 1
                     AddChildNode(1, J, .Sections(X).Title, NodeTOPParent, NodeLastLEVEL1)
-                    For Y As Integer = 1 To .Sections(X).EntryCount
+                    For Y As Integer = 1 To .Sections(X).Level
                         J += 1
-                        AddChildNode(2, J, .Sections(X).Entries(Y).Title, NodeTOPParent, NodeLastLEVEL1)
+                        AddChildNode(2, J, .Sections(X).Items(Y).Title, NodeTOPParent, NodeLastLEVEL1)
                     Next
                 Next
             End With
@@ -285,13 +285,13 @@ Partial Public NotInheritable Class PasswordForm
             Case Enums._OutLineTop.Analysis
                 NodeName = StringTable.ReadString(305991)
                 ' TopSections 1, 2 and 3 feed Analysis, Graphics and Tools in that order.
-                List = GlobalSettings.CurrentPanelState.TopSections(1).Destination
+                List = GlobalSettings.CurrentPanelState.Nodes(1).Destination
             Case Enums._OutLineTop.Graphics
                 NodeName = StringTable.ReadString(306038)
-                List = GlobalSettings.CurrentPanelState.TopSections(2).Destination
+                List = GlobalSettings.CurrentPanelState.Nodes(2).Destination
             Case Enums._OutLineTop.Tools
                 NodeName = StringTable.ReadString(306085)
-                List = GlobalSettings.CurrentPanelState.TopSections(3).Destination
+                List = GlobalSettings.CurrentPanelState.Nodes(3).Destination
             Case Enums._OutLineTop.Favorites
                 NodeName = StringTable.ReadString(302266)
                 BuildSelectionText(List)

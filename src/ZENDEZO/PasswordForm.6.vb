@@ -92,8 +92,8 @@ Partial Public NotInheritable Class PasswordForm
 
         ReDim _procedureItems(IP)
         Dim BP As Int32 = 0
-        For i = 1 To GlobalSettings.CurrentPanelState.SectionCount
-            For j = 1 To GlobalSettings.CurrentPanelState.Sections(i).Depth
+        For i = 1 To GlobalSettings.CurrentPanelState.Count
+            For j = 1 To GlobalSettings.CurrentPanelState.Nodes(i).Depth
                 BP += 1
                 ' Capacity starts at 200 and grows by 100 before the slot is written. Index 0 is
                 ' unused, so BP counts entries from 1.
@@ -101,16 +101,16 @@ Partial Public NotInheritable Class PasswordForm
                     IP += 100
                     ReDim Preserve _procedureItems(IP)
                 End If
-                FillEntry(_procedureItems(BP), GlobalSettings.CurrentPanelState.Sections(i).Title + StringTable.ReadString(306230) + GlobalSettings.CurrentPanelState.Sections(i).Sections(j).Title, i, j, 0, GlobalSettings.CurrentPanelState.Sections(i).Sections(j).ProcedureList, False)
+                FillEntry(_procedureItems(BP), GlobalSettings.CurrentPanelState.Nodes(i).Title + StringTable.ReadString(306230) + GlobalSettings.CurrentPanelState.Nodes(i).Sections(j).Title, i, j, 0, GlobalSettings.CurrentPanelState.Nodes(i).Sections(j).Target, False)
                 ' One entry per subsection (level 0), then one per item. Two subsections with 3
                 ' items each give 2 + 6 = 8 entries.
-                For k = 1 To GlobalSettings.CurrentPanelState.Sections(i).Sections(j).ItemCount
+                For k = 1 To GlobalSettings.CurrentPanelState.Nodes(i).Sections(j).Level
                     BP += 1
                     If BP > IP Then
                         IP += 100
                         ReDim Preserve _procedureItems(IP)
                     End If
-                    FillEntry(_procedureItems(BP), GlobalSettings.CurrentPanelState.Sections(i).Title + StringTable.ReadString(306230) + GlobalSettings.CurrentPanelState.Sections(i).Sections(j).Title + StringTable.ReadString(306230) + GlobalSettings.CurrentPanelState.Sections(i).Sections(j).Items(k).Title, i, j, k, GlobalSettings.CurrentPanelState.Sections(i).Sections(j).Items(k).ProcedureList, False)
+                    FillEntry(_procedureItems(BP), GlobalSettings.CurrentPanelState.Nodes(i).Title + StringTable.ReadString(306230) + GlobalSettings.CurrentPanelState.Nodes(i).Sections(j).Title + StringTable.ReadString(306230) + GlobalSettings.CurrentPanelState.Nodes(i).Sections(j).Items(k).Title, i, j, k, GlobalSettings.CurrentPanelState.Nodes(i).Sections(j).Items(k).Target, False)
                 Next
             Next
         Next

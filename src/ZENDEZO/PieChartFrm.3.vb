@@ -16,7 +16,7 @@ Partial Public NotInheritable Class PieChartFrm
         ChartInput.SpInParms.Formtype = _dialogMode
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
         CheckBoxFifth.Checked = GlobalSettings.ShowLegend
-        CloseButton.Visible = GlobalSettings.CurrentProjectInfo.Licensee = Licensing.myLicense.Test
+        CloseButton.Visible = GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test
         ChartHelpers.ApplyPictureDisplayMode(GlobalSettings.ShowLegend, PictureBoxFirst, 0)
         CurveFitting.AddVideoMenuItems(ToolbarPanel, ExportButton, HelpAboutItem)
         Select Case ChartInput.SpInParms.GraphicsInitType

@@ -38,7 +38,7 @@ Partial Public NotInheritable Class RosePlotFrm
         System.Windows.Forms.Cursor.Current = Windows.Forms.Cursors.WaitCursor
 
         ShowValuesCheckBox.Checked = GlobalSettings.ShowLegend
-        buttonNc1.Visible = (GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test)
+        buttonNc1.Visible = (GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test)
 
         Dim showLegend As Boolean = GlobalSettings.ShowLegend
         Dim plotPicture As PictureBox = PlotPictureBox

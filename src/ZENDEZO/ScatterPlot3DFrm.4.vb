@@ -19,7 +19,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 
         Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
         GetShowLegendCheckBox().Checked = GlobalSettings.ShowYAxis
-        Button32.Visible = GlobalSettings.CurrentProjectInfo.LicenseLevel = Licensing.myLicense.Test
+        Button32.Visible = GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test
         If _plotSettings.Params.ShowNoInt = 0 Then CheckBox05.Visible = False
         If _plotSettings.Params.ShowAlpha = 0 Then
             AlphaLabel.Visible = False

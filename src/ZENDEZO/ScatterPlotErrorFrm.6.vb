@@ -20,7 +20,7 @@ Namespace ZENDEZO
         MenuItem1 = menuItem
         Me.ApplyButton = applyButton
         Me.LegendPanel = legendPanel
-        Button44.Visible = (GlobalSettings.CurrentProjectInfo.LicenseLevel = Licensing.myLicense.Test)
+        Button44.Visible = (GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test)
         If ScatterPlotIn.ScatterParms.ShowNoInt = 0 Then CheckBox36.Visible = False
         If ScatterPlotIn.ScatterParms.ShowAlpha = 0 Then
             LabelNC14.Visible = False

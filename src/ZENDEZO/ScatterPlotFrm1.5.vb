@@ -27,7 +27,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
         OrangeButton = orangeButton
         SecondaryPanel = DirectCast(panel, RenlevoControls.PanelNC)
 
-        CloseButton.Visible = GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test
+        CloseButton.Visible = GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test
 
         'Check if we have the Y-Intercept checkbox create on the Form
         If PlotInput.ScatterParms.ShowNoInt = 0 Then

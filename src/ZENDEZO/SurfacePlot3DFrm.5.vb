@@ -57,7 +57,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         Cursor.Current = Cursors.WaitCursor
 
         CheckBox034.Checked = GlobalSettings.ShowYAxis
-        RunButton.Visible = (GlobalSettings.CurrentProjectInfo.VersionType = Licensing.myLicense.Test)
+        RunButton.Visible = (GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test)
         Select Case InputModel.PlotParams.GraphicsInitType
             Case 1
                 CurveFitting.UniqueNameCounter = CurveFitting.UniqueNameCounter + 1

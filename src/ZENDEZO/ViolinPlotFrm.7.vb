@@ -15,7 +15,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
         ' run.
         _errorBarDepth = 1
 
-        Button35.Visible = (GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test)
+        Button35.Visible = (GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test)
 
         DataInputType = PlotInput.SPL.ProcDataInputType
         ' Only the two percentile form types keep this tab; every other type hides it.
