@@ -54,5 +54,12 @@ Namespace RENLEVO1
                 e.Graphics.DrawRectangle(SystemPens.ControlDark, 0, 0, Width - 1, Height - 1)
             End If
         End Sub
+
+        ''' <summary>Shows popup just below this button, owned by owner.</summary>
+        Public Sub ShowPopup(ByVal owner As Form, ByVal popup As Form)
+            popup.StartPosition = FormStartPosition.Manual
+            popup.Location = PointToScreen(New Point(0, Height))
+            popup.Show(owner)
+        End Sub
     End Class
 End Namespace

@@ -2,5 +2,12 @@ Namespace RenlevoControls
     ''' <summary>A DropDownButtonOrange whose window is filled by its GetWindowReady handler.</summary>
     Public Class DropDownButtonOrangeCustomPopup
         Inherits DropDownButtonOrange
+
+        ''' <summary>Shows popup just below this button, owned by owner.</summary>
+        Public Sub ShowPopup(ByVal owner As Form, ByVal popup As Form)
+            popup.StartPosition = FormStartPosition.Manual
+            popup.Location = PointToScreen(New Point(0, Height))
+            popup.Show(owner)
+        End Sub
     End Class
 End Namespace

@@ -107,17 +107,17 @@ Partial Public NotInheritable Class GrdFrm
         VarName = Replace(VarName, StringTable.ReadString(424615), StringTable.ReadString(37525))
         ' Type 1 forces the transform editor and Type 2 the group editor, whatever the text says.
         If VarName = StringTable.ReadString(424618) Or Type = 1 Then
-            CTrFrm.Set_Transform_Comment(Me, OneVar.Transform, TransColumn)
+            TransformIfThenFrm.ShowTransformDialog(Me, OneVar.Transform, TransColumn)
         ElseIf VarName = StringTable.ReadString(424633) Or Type = 2 Then
-            CTrFrm.Set_Group_Comment(Me, OneVar.Transform, TransColumn)
+            TransformIfThenFrm.ShowEditDialog(Me, OneVar.Transform, TransColumn)
         Else
             ' With no recognised prefix, the group-by info decides: Partial opens the transform
             ' editor, Full the group editor, and any other mode opens nothing.
-            Dim MyGroupbyInfo As LogicEntry = VariablesFrm.GetGroupByVarInfo(TransColumn)
+            Dim MyGroupbyInfo As LogicEntry = TransformEditFrm.ShowEditDialog(TransColumn)
             If MyGroupbyInfo.Mode = LoadMode.[Partial] Then
-                CTrFrm.Set_Transform_Comment(Me, MyGroupbyInfo.Expression, TransColumn)
+                TransformIfThenFrm.ShowTransformDialog(Me, MyGroupbyInfo.Expression, TransColumn)
             ElseIf MyGroupbyInfo.Mode = LoadMode.Full Then
-                CTrFrm.Set_Group_Comment(Me, MyGroupbyInfo.Expression, TransColumn)
+                TransformIfThenFrm.ShowEditDialog(Me, MyGroupbyInfo.Expression, TransColumn)
             End If
         End If
     End Sub
@@ -179,7 +179,7 @@ Partial Public NotInheritable Class GrdFrm
             End If
         End If
         'call the edit filters function to actually edit the filters
-        FilterFrm.Edit_Filters(_groupByDefinition.FilterValue, VarToStart, ParentFrm)
+        FilterEditFrmNew.ShowFilterDialog(_groupByDefinition.FilterValue, VarToStart, ParentFrm)
     End Sub
     Public Sub FilterSubs(ByVal SubNo As Integer, ByRef ParentFrm As System.Windows.Forms.Form)
         Try

@@ -63,7 +63,7 @@ Partial Public NotInheritable Class PanelFrm
                 ' item's handler.
                 MenuItemSecondary.PerformClick()
             Case Menu_Help_ThisProc.Name
-                HelpLauncher.OpenHelpForEntry(ProcIdNum, HelpLauncher.HelpMode.Plain)
+                HelpLauncher.OpenHelpForEntry(ProcIdNum, HelpLauncher.HelpPageKind.Plain)
 
             Case Menu_Help_Videos_ThisProcVideo.Name
                 ' ProcIdNum must be a valid index into ProcedureEntries, or the lookup fails.

@@ -105,11 +105,11 @@ Partial Public NotInheritable Class PanelFrm
                     Menu_Help_GuideMe_Backward.PerformClick()
 
                 Case OrangeButton10.Name
-                    HelpLauncher.OpenHelpForEntry(ProcIdNum, HelpLauncher.HelpTables.Dated)
+                    HelpLauncher.OpenHelpForEntry(ProcIdNum, HelpLauncher.HelpPageKind.Dated)
                     Exit Select
 
                 Case OrangeButton9.Name
-                    HelpLauncher.OpenHelpForEntry(ProcIdNum, HelpLauncher.HelpTables.Timed)
+                    HelpLauncher.OpenHelpForEntry(ProcIdNum, HelpLauncher.HelpPageKind.Timed)
                     Exit Select
 
                 Case OrangeButton8.Name

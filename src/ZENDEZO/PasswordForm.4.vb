@@ -251,7 +251,7 @@ Partial Public NotInheritable Class PasswordForm
                     Table(NumItems, Sect) = StringTable.ReadString(305119) : NumItems = NumItems + 1
                     Table(NumItems, Sect) = StringTable.ReadString(305210) : NumItems = NumItems + 1
                 Else
-                    FillUniqueSortedItems(Sect, .Sections(Sect).Title, .Sections(Sect).Contents, NumItems, MaxRow, Table)
+                    FillUniqueSortedItems(Sect, .Sections(Sect).Title, .Sections(Sect).Target, NumItems, MaxRow, Table)
                 End If
             Next
         End With
@@ -299,7 +299,7 @@ Partial Public NotInheritable Class PasswordForm
         Dim ColSections As Integer
         With GlobalSettings.CurrentPanelState.Nodes(3)
             ColSections = NumCols - 1
-            Me.FillUniqueSortedItems(ColSections, StringTable.ReadString(201744), .Sections(2).Contents, NumItems, MaxRow, Table)
+            Me.FillUniqueSortedItems(ColSections, StringTable.ReadString(201744), .Sections(2).Target, NumItems, MaxRow, Table)
         End With
 
         Dim SectionItems(NumItems + 2) As String
@@ -344,7 +344,7 @@ Partial Public NotInheritable Class PasswordForm
             ColLast = NumCols
             ' Sections 1 and 3 are joined with the same separator used for the procedure list and
             ' filled as one column.
-            Me.FillUniqueSortedItems(NumCols, StringTable.ReadString(305773), .Sections(1).Contents & StringTable.ReadString(37484) & .Sections(3).Contents, NumItems, MaxRow, Table)
+            Me.FillUniqueSortedItems(NumCols, StringTable.ReadString(305773), .Sections(1).Target & StringTable.ReadString(37484) & .Sections(3).Target, NumItems, MaxRow, Table)
         End With
 
         Dim LastItems(NumItems) As String
