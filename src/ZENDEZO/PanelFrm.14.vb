@@ -199,57 +199,57 @@ Partial Public NotInheritable Class PanelFrm
                     ' Unlike the scatter cases, PlotSubType and ShowNoInt are set before InString
                     ' and outside the Try. An exception from them is not swallowed and stops the
                     ' handler.
-                    ControlChartFrm.ControlChart.SPL.GraphicsInitType = 1
-                    ControlChartFrm.ControlChart.SPL.PlotSubType = PanelObjects(Index).PlotSubType
-                    ControlChartFrm.ControlChart.SPL.ShowNoInt = PanelObjects(Index).ShowNoInt
-                    ControlChartFrm.ControlChart.InString = CStr(PanelObjects(Index).V(0))
+                    DemingRegPlotFrm._plotInput.SPL.GraphicsInitType = 1
+                    DemingRegPlotFrm._plotInput.SPL.PlotSubType = PanelObjects(Index).PlotSubType
+                    DemingRegPlotFrm._plotInput.SPL.ShowNoInt = PanelObjects(Index).ShowNoInt
+                    DemingRegPlotFrm._plotInput.InString = CStr(PanelObjects(Index).V(0))
                     Try
-                        ControlChartFrm.ControlChart.SPL.ShowRadiusPct = PanelObjects(Index).ShowRadiusPct
+                        DemingRegPlotFrm._plotInput.SPL.ShowRadiusPct = PanelObjects(Index).ShowRadiusPct
                         GlobalSettings.IsSelectionActive = ((PanelObjects(Index).EditPlotDuringRunIndex) > 0)
                         If GlobalSettings.IsSelectionActive Then GlobalSettings.IsPrinting = CType(PanelObjects(PanelObjects(Index).EditPlotDuringRunIndex).V(0), Boolean)
-                        ControlChartFrm.ShowDialog()
-                        If Not ControlChartFrm.Cancelled Then
+                        DemingRegPlotFrm.ShowDialog()
+                        If Not DemingRegPlotFrm._flagA Then
                             If GlobalSettings.IsSelectionActive Then CType(Checkbox1(PanelObjects(Index).EditPlotDuringRunIndex), CheckBox).Checked = GlobalSettings.IsPrinting
-                            PanelObjects(Index).V(0) = ControlChartFrm.ControlChart.InString
+                            PanelObjects(Index).V(0) = DemingRegPlotFrm._plotInput.InString
                         End If
                     Catch
                     End Try
-                    ControlChartFrm.Dispose()
+                    DemingRegPlotFrm.Dispose()
                 Case Enums._FormType.MultiBarChartFrm
                     Cursor.Current = Cursors.WaitCursor
-                    MultiBarChartFrm.session.SPL.GraphicsInitType = 1
-                    MultiBarChartFrm.session.SPL.PlotSubType = PanelObjects(Index).PlotSubType
-                    MultiBarChartFrm.session.SPL.ShowNoInt = PanelObjects(Index).ShowNoInt
-                    MultiBarChartFrm.session.InString = CStr(PanelObjects(Index).V(0))
+                    BAPlotFrm._plotInType.SPL.GraphicsInitType = 1
+                    BAPlotFrm._plotInType.SPL.PlotSubType = PanelObjects(Index).PlotSubType
+                    BAPlotFrm._plotInType.SPL.ShowNoInt = PanelObjects(Index).ShowNoInt
+                    BAPlotFrm._plotInType.InString = CStr(PanelObjects(Index).V(0))
                     Try
-                        MultiBarChartFrm.session.SPL.ShowRadiusPct = PanelObjects(Index).ShowRadiusPct
+                        BAPlotFrm._plotInType.SPL.ShowRadiusPct = PanelObjects(Index).ShowRadiusPct
                         GlobalSettings.IsSelectionActive = ((PanelObjects(Index).EditPlotDuringRunIndex) > 0)
                         If GlobalSettings.IsSelectionActive Then GlobalSettings.IsPrinting = CType(PanelObjects(PanelObjects(Index).EditPlotDuringRunIndex).V(0), Boolean)
-                        MultiBarChartFrm.ShowDialog()
-                        If Not MultiBarChartFrm.Cancelled Then
+                        BAPlotFrm.ShowDialog()
+                        If Not BAPlotFrm._plotFlag Then
                             If GlobalSettings.IsSelectionActive Then CType(Checkbox1(PanelObjects(Index).EditPlotDuringRunIndex), CheckBox).Checked = GlobalSettings.IsPrinting
-                            PanelObjects(Index).V(0) = MultiBarChartFrm.session.InString
+                            PanelObjects(Index).V(0) = BAPlotFrm._plotInType.InString
                         End If
                     Catch
                     End Try
-                    MultiBarChartFrm.Dispose()
+                    BAPlotFrm.Dispose()
                 Case Enums._FormType.RegPredLinesFrm
                     Cursor.Current = Cursors.WaitCursor
-                    RegPredLinesFrm.PredLines.SPL.GraphicsInitType = 1
-                    RegPredLinesFrm.PredLines.SPL.PlotSubType = PanelObjects(Index).PlotSubType
-                    RegPredLinesFrm.PredLines.InString = CStr(PanelObjects(Index).V(0))
+                    ProbPlotFrm._inputData.SPL.GraphicsInitType = 1
+                    ProbPlotFrm._inputData.SPL.PlotSubType = PanelObjects(Index).PlotSubType
+                    ProbPlotFrm._inputData.InString = CStr(PanelObjects(Index).V(0))
                     Try
-                        RegPredLinesFrm.PredLines.SPL.ShowRadiusPct = PanelObjects(Index).ShowRadiusPct
+                        ProbPlotFrm._inputData.SPL.ShowRadiusPct = PanelObjects(Index).ShowRadiusPct
                         GlobalSettings.IsSelectionActive = ((PanelObjects(Index).EditPlotDuringRunIndex) > 0)
                         If GlobalSettings.IsSelectionActive Then GlobalSettings.IsPrinting = CType(PanelObjects(PanelObjects(Index).EditPlotDuringRunIndex).V(0), Boolean)
-                        RegPredLinesFrm.ShowDialog()
-                        If Not RegPredLinesFrm.Cancelled Then
+                        ProbPlotFrm.ShowDialog()
+                        If Not ProbPlotFrm._flagOne Then
                             If GlobalSettings.IsSelectionActive Then CType(Checkbox1(PanelObjects(Index).EditPlotDuringRunIndex), CheckBox).Checked = GlobalSettings.IsPrinting
-                            PanelObjects(Index).V(0) = RegPredLinesFrm.PredLines.InString
+                            PanelObjects(Index).V(0) = ProbPlotFrm._inputData.InString
                         End If
                     Catch
                     End Try
-                    RegPredLinesFrm.Dispose()
+                    ProbPlotFrm.Dispose()
                 Case Enums._FormType.ParetoFrm
                     Cursor.Current = Cursors.WaitCursor
                     Dim ParetoForm1 As ParetoFrm = ParetoFrm
@@ -577,35 +577,35 @@ Partial Public NotInheritable Class PanelFrm
 
                 Case Enums._FormType.QuantileBoxPlotFrm
                     Cursor.Current = Cursors.WaitCursor
-                    QuantileBoxPlotFrm.PlotContext.SPL.GraphicsInitType = 1
-                    QuantileBoxPlotFrm.PlotContext.InString = CStr(PanelObjects(Index).V(0))
+                    CFPlotFrm._plotInput.SPL.GraphicsInitType = 1
+                    CFPlotFrm._plotInput.InString = CStr(PanelObjects(Index).V(0))
                     Try
                         GlobalSettings.IsSelectionActive = ((PanelObjects(Index).EditPlotDuringRunIndex) > 0)
                         If GlobalSettings.IsSelectionActive Then GlobalSettings.IsPrinting = CType(PanelObjects(PanelObjects(Index).EditPlotDuringRunIndex).V(0), Boolean)
-                        QuantileBoxPlotFrm.ShowDialog()
-                        If Not QuantileBoxPlotFrm.Cancelled Then
+                        CFPlotFrm.ShowDialog()
+                        If Not CFPlotFrm._isInteractive Then
                             If GlobalSettings.IsSelectionActive Then CType(Checkbox1(PanelObjects(Index).EditPlotDuringRunIndex), CheckBox).Checked = GlobalSettings.IsPrinting
-                            PanelObjects(Index).V(0) = QuantileBoxPlotFrm.PlotContext.InString
+                            PanelObjects(Index).V(0) = CFPlotFrm._plotInput.InString
                         End If
                     Catch
                     End Try
-                    QuantileBoxPlotFrm.Dispose()
+                    CFPlotFrm.Dispose()
 
                 Case Enums._FormType.DiagnosticsFrm
                     Cursor.Current = Cursors.WaitCursor
-                    DiagnosticsFrm.PlotContext.SPL.GraphicsInitType = 1
-                    DiagnosticsFrm.PlotContext.InString = CStr(PanelObjects(Index).V(0))
+                    RosePlotFrm.Input.SPL.GraphicsInitType = 1
+                    RosePlotFrm.Input.InString = CStr(PanelObjects(Index).V(0))
                     Try
                         GlobalSettings.IsSelectionActive = ((PanelObjects(Index).EditPlotDuringRunIndex) > 0)
                         If GlobalSettings.IsSelectionActive Then GlobalSettings.IsPrinting = CType(PanelObjects(PanelObjects(Index).EditPlotDuringRunIndex).V(0), Boolean)
-                        DiagnosticsFrm.ShowDialog()
-                        If Not DiagnosticsFrm.Cancelled Then
+                        RosePlotFrm.ShowDialog()
+                        If Not RosePlotFrm.RosePlotFlag Then
                             If GlobalSettings.IsSelectionActive Then CType(Checkbox1(PanelObjects(Index).EditPlotDuringRunIndex), CheckBox).Checked = GlobalSettings.IsPrinting
-                            PanelObjects(Index).V(0) = DiagnosticsFrm.PlotContext.InString
+                            PanelObjects(Index).V(0) = RosePlotFrm.Input.InString
                         End If
                     Catch
                     End Try
-                    DiagnosticsFrm.Dispose()
+                    RosePlotFrm.Dispose()
 
                 Case Enums._FormType.ForestPlotFrm
                     Cursor.Current = Cursors.WaitCursor
@@ -645,38 +645,38 @@ Partial Public NotInheritable Class PanelFrm
 
                 Case Enums._FormType.KMPlotFrm
                     Cursor.Current = Cursors.WaitCursor
-                    KMPlotFrm.KMInput.SPL.GraphicsInitType = 1
-                    KMPlotFrm.KMInput.InString = CStr(PanelObjects(Index).V(0))
+                    KMPlotFrm.PlotInput.SPL.GraphicsInitType = 1
+                    KMPlotFrm.PlotInput.InString = CStr(PanelObjects(Index).V(0))
                     ' PlotSubType is cast to KMPlotFileModule.PlotKind without a range check, like
                     ' the other enum casts in this method.
-                    KMPlotFrm.PlotSettings.PlotType = CType(PanelObjects(Index).PlotSubType, KMPlotFileModule.PlotKind)
+                    KMPlotFrm.Plot.PlotType = CType(PanelObjects(Index).PlotSubType, KMPlotFileModule.PlotKind)
                     Try
                         GlobalSettings.IsSelectionActive = ((PanelObjects(Index).EditPlotDuringRunIndex) > 0)
                         If GlobalSettings.IsSelectionActive Then GlobalSettings.IsPrinting = CType(PanelObjects(PanelObjects(Index).EditPlotDuringRunIndex).V(0), Boolean)
                         KMPlotFrm.ShowDialog()
-                        If Not KMPlotFrm.Cancelled Then
+                        If Not KMPlotFrm._isLoaded2 Then
                             If GlobalSettings.IsSelectionActive Then CType(Checkbox1(PanelObjects(Index).EditPlotDuringRunIndex), CheckBox).Checked = GlobalSettings.IsPrinting
-                            PanelObjects(Index).V(0) = KMPlotFrm.KMInput.InString
+                            PanelObjects(Index).V(0) = KMPlotFrm.PlotInput.InString
                         End If
                     Catch
                     End Try
                     KMPlotFrm.Dispose()
                 Case Enums._FormType.PresetChartFrm
                     Cursor.Current = Cursors.WaitCursor
-                    PresetChartFrm.StageLabelStore.SPL.GraphicsInitType = 1
-                    PresetChartFrm.StageLabelStore.InString = CStr(PanelObjects(Index).V(0))
-                    PresetChartFrm.PresetChart.PlotType = CType(PanelObjects(Index).PlotSubType, ChartPresets.ChartKind)
+                    QCPlotFrm.PlotInput.SPL.GraphicsInitType = 1
+                    QCPlotFrm.PlotInput.InString = CStr(PanelObjects(Index).V(0))
+                    QCPlotFrm.Plot.PlotType = CType(PanelObjects(Index).PlotSubType, ChartPresets.ChartKind)
                     Try
                         GlobalSettings.IsSelectionActive = ((PanelObjects(Index).EditPlotDuringRunIndex) > 0)
                         If GlobalSettings.IsSelectionActive Then GlobalSettings.IsPrinting = CType(PanelObjects(PanelObjects(Index).EditPlotDuringRunIndex).V(0), Boolean)
-                        PresetChartFrm.ShowDialog()
-                        If Not PresetChartFrm.Cancelled Then
+                        QCPlotFrm.ShowDialog()
+                        If Not QCPlotFrm._hasChanges Then
                             If GlobalSettings.IsSelectionActive Then CType(Checkbox1(PanelObjects(Index).EditPlotDuringRunIndex), CheckBox).Checked = GlobalSettings.IsPrinting
-                            PanelObjects(Index).V(0) = PresetChartFrm.StageLabelStore.InString
+                            PanelObjects(Index).V(0) = QCPlotFrm.PlotInput.InString
                         End If
                     Catch
                     End Try
-                    PresetChartFrm.Dispose()
+                    QCPlotFrm.Dispose()
             End Select
         End If
     End Sub
