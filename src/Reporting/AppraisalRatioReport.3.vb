@@ -25,7 +25,7 @@ Partial Friend NotInheritable Class AppraisalRatioReport
             objIndex = {161}
         End If
 
-        GlobalSettings.CurrentProcDataStorage.Initialize(objIndex, Nothing, 1, "", "", 163, 164, 165, 166, 167, 168, 169, _
+        GlobalSettings.CurrentProcDataStorage.InitializeStorage(objIndex, Nothing, 1, "", "", 163, 164, 165, 166, 167, 168, 169, _
              170, helpLines, Nothing, Nothing, PanelObjects, "")
 
         ' Pattern only takes a non-empty FormError, otherwise it keeps its previous value.

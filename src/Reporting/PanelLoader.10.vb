@@ -328,6 +328,9 @@ Partial Module PanelLoader
     Public Enum PanelKind As Integer
         Standard = 0
         Alternate = 1
+        GroupCount = 2
+        SingleList = 3
+        TwoLists = 4
     End Enum
 
     Public Enum FieldKind As Integer

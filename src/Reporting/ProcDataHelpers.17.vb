@@ -193,7 +193,7 @@ Namespace Reporting
 			AppHost.ActiveDataFactory.GetActiveForm().FlagEvent = True
 
 			'make sure has correct information as to whether data columns that can bne missing contain alphas or not
-			For setnum = 1 To d.NumSets
+			For setnum As Int32 = 1 To d.NumSets
 				For ItemNum = 1 To d.NumItemsAvailable
 					With d.Sets(setnum).Items(ItemNum)
 						If .Active = 1 Then
@@ -231,7 +231,7 @@ Namespace Reporting
 					' Rows never passed to StoreValue are skipped, which leaves those sheet cells
 					' untouched. Row 0 of the buffer is never written.
 					If d.RowStored(Row1) = True Then
-						WriteCellValue(AppHost.ActiveDataFactory.GetActiveForm().GetSpreadSheet(), Row1, Col1, d.StorageData(Row1, Col))
+						WriteCellValue(AppHost.ActiveDataFactory.GetActiveForm().GetSpreadSheet().ActiveSheet, Row1, Col1, d.StorageData(Row1, Col))
 					End If
 				Next
 			Next

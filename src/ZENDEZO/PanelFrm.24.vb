@@ -366,14 +366,14 @@ Partial Public Class PanelFrm
 						Row2 = ListV.RowCount
 						TmpStr2 = ""
 						FormatString = ""
-						For j1 = 1 To GlobalSettings.DefaultOptions.ColumnLength
-							If GlobalSettings.DefaultOptions.ColumnList(j1).ControlIndex = .ControlIndex(iSet) Then
-								Col1 = GlobalSettings.DefaultOptions.ColumnList(j1).Col1
-								Col2 = GlobalSettings.DefaultOptions.ColumnList(j1).Col2
-								Row1 = GlobalSettings.DefaultOptions.ColumnList(j1).Row1
-								Row2 = GlobalSettings.DefaultOptions.ColumnList(j1).Row2
-								TmpStr2 = GlobalSettings.DefaultOptions.ColumnList(j1).SelectorString
-								FormatString = GlobalSettings.DefaultOptions.ColumnList(j1).Format
+						For j1 = 1 To GlobalSettings.DefaultOptions.Count
+							If GlobalSettings.DefaultOptions.Items(j1).ControlIndex = .ControlIndex(iSet) Then
+								Col1 = GlobalSettings.DefaultOptions.Items(j1).Col1
+								Col2 = GlobalSettings.DefaultOptions.Items(j1).Col2
+								Row1 = GlobalSettings.DefaultOptions.Items(j1).Row1
+								Row2 = GlobalSettings.DefaultOptions.Items(j1).Row2
+								TmpStr2 = GlobalSettings.DefaultOptions.Items(j1).SelectorString
+								FormatString = GlobalSettings.DefaultOptions.Items(j1).Format
 								Exit For
 							End If
 						Next j1

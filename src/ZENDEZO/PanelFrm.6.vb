@@ -179,7 +179,7 @@ Partial Public Class PanelFrm
         ArraySorter.RankByTwoDoubleKeys(_pendingCount, RowArrayTop, RowArrayLeft, _rowHeights) 'Putting the fields in column order
         'Now Working on the Layout Panel to display the the tabs and panels
         For Row = 1 To Layout2.ItemCount
-            RestoreItemOrder(Layout2.Items(Row).ItemOrder)
+            RestoreItemOrder(Layout2.Items(Row).Indexes)
         Next Row
         For Col = 1 To _pendingCount  'Set the tab order for the fields, was originally in the loop, but creates problems for Fieldnames and TextXXX boxes.
             ' This is a double lookup from rank to slot to field. If _rowHeights(1) = 3 and
