@@ -126,8 +126,8 @@ Partial Public NotInheritable Class GrdFrm
             ' The command is read from index 1; a recovery request also needs indices 2 and 3.
             command = UCase(parts(1))
             If command = StringTable.ReadString(418703) Then
-                GlobalSettings.ActiveReportStyle.RecoverySource = parts(2)
-                GlobalSettings.ActiveReportStyle.RecoveryTarget = parts(3)
+                GlobalSettings.ActiveReportStyle.Name = parts(2)
+                GlobalSettings.ActiveReportStyle.Description = parts(3)
                 ProcDataHelpers.HandleRecoveryCommand(3)
             Else
                 ListSamples.RemoveAllOccurrences(GlobalSettings.RecentFileName, StringTable.ReadString(388185))

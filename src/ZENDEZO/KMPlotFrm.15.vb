@@ -231,7 +231,7 @@ Partial Public NotInheritable Class KMPlotFrm
             ChartHelpers.FillComboFromDelimited(TitleCombo, StrTitle(LoopG - 1))
             ' The filled combo is stored back through the setter, which needs it to be a
             ' ComboBoxNC at run time or the cast throws.
-            ComboBoxSlot03(CType(TitleCombo, ComboBoxNC))
+            ComboBoxSlot03 = CType(TitleCombo, ComboBoxNC)
             LoopC = LoopG
             With Plot.Legend.TextLabels(LoopC)
                 If Not (Bl) Then
