@@ -927,7 +927,7 @@ RepeatProcedure:
                             newProc.BuildGroupSequentialDesign(ProcIdNum, PanelObjects, Me)
                         Case 502
                             Dim newProc As New GSTwoProps
-                            newProc.RunAnalysis(ProcIdNum, PanelObjects, Me)
+                            newProc.GSTwoPropProcessPanels(ProcIdNum, PanelObjects, Me)
                         Case 503
                             Dim newProc As New GSTwoSurv
                             newProc.ComputeGroupSequential(ProcIdNum, PanelObjects, Me)
@@ -981,7 +981,7 @@ RepeatProcedure:
                             newProc.LoadPanelDesign(ProcIdNum, PanelObjects, Me)
                         Case 523
                             Dim newProc As New GSOneMeanTNI
-                            newProc.RunAnalysis(ProcIdNum, PanelObjects, Me)
+                            newProc.Report(ProcIdNum, PanelObjects, Me)
                         Case 524
                             Dim newProc As New GSOneMeanTSM
                             newProc.BuildGroupSequentialDesign(ProcIdNum, PanelObjects, Me)
@@ -993,7 +993,7 @@ RepeatProcedure:
                             newProc.LoadDesignParameters(ProcIdNum, PanelObjects, Me)
                         Case 527
                             Dim newProc As New GSOnePropSM
-                            newProc.RunAnalysis(ProcIdNum, PanelObjects, Me)
+                            newProc.PowerDesignGSOnePropSM(ProcIdNum, PanelObjects, Me)
                         Case 528
                             Dim newProc As New GSTwoPoissons
                             newProc.BuildStageDesign(ProcIdNum, PanelObjects, Me)
@@ -1020,7 +1020,7 @@ RepeatProcedure:
                             newProc.ComputeSurvivalDesign(ProcIdNum, PanelObjects, Me)
                         Case 536
                             Dim newProc As New GSOneSurvSM
-                            newProc.RunAnalysis(ProcIdNum, PanelObjects, Me)
+                            newProc.SMBtn(ProcIdNum, PanelObjects, Me)
                         Case 537
                             Dim newProc As New PanelExporter
                             newProc.ExportPanel(ProcIdNum, PanelObjects, Me)
