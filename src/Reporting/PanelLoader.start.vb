@@ -20,5 +20,21 @@ Partial Module PanelLoader
         Friend Format As String
     End Structure
 
+    ''' <summary>
+    ''' The starting text of a panel's grid in the form LoadTableData reads: the row count, the
+    ''' column count, then rows × columns cells row by row, each cell blank. The panel kind picks
+    ''' no other contents.
+    ''' </summary>
+    Public Function BuildGridText(ByVal kind As Integer, ByVal rows As Integer, ByVal cols As Integer) As String
+        Dim rowSeparator As String = StringTable.ReadString(293506)
+        Dim colSeparator As String = StringTable.ReadString(293509)
+        Dim cells As New System.Text.StringBuilder
+        Dim cellCount As Integer = Math.Max(0, rows) * Math.Max(0, cols)
+        For cellIndex As Integer = 1 To cellCount - 1
+            cells.Append(colSeparator)
+        Next
+        Return CStr(rows) & rowSeparator & CStr(cols) & rowSeparator & cells.ToString()
+    End Function
+
 End Module
 End Namespace

@@ -879,9 +879,9 @@ Namespace Reporting
                     ' The page is marked changed when a control becomes hidden or goes from hidden
                     ' to enabled. Page is zero-based, hence the + 1.
                     If State = -1 Then
-                        Frm.Layout2.Pages(Objs(ChildIdx).Page + 1).Changed = True
+                        Frm.Layout2.Steps(Objs(ChildIdx).Page + 1).IsChecked = True
                     ElseIf State = 1 And Objs(ChildIdx).Enabled = -1 Then
-                        Frm.Layout2.Pages(Objs(ChildIdx).Page + 1).Changed = True
+                        Frm.Layout2.Steps(Objs(ChildIdx).Page + 1).IsChecked = True
                     End If
                     ' Stored before recursing, because the recursive call reads this object's
                     ' Enabled when it treats it as a parent.

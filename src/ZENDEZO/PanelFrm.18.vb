@@ -347,7 +347,7 @@ Partial Public NotInheritable Class PanelFrm
         End Select
 
         'Fill with default values & reload
-        PanelObjects(Index).V(0) = Reporting.PanelLoader.BuildDefaultPanelText(CType(ProcIdNum, Enums.ProcessKind), NRows, NCols)
+        PanelObjects(Index).V(0) = Reporting.PanelLoader.BuildGridText(CType(ProcIdNum, Enums.ProcessKind), NRows, NCols)
         LoadPanel(Index, CStr(PanelObjects(Index).V(0)), True)
         ' Focus is set first so the active cell shows on the first data cell.
         Spreadsheet(Index).Focus()
