@@ -217,12 +217,12 @@ Partial Public NotInheritable Class PanelFrm
                     DemingRegPlotFrm.Dispose()
                 Case Enums._FormType.MultiBarChartFrm
                     Cursor.Current = Cursors.WaitCursor
-                    BAPlotFrm._plotInType.SPL.GraphicsInitType = 1
-                    BAPlotFrm._plotInType.SPL.PlotSubType = PanelObjects(Index).PlotSubType
-                    BAPlotFrm._plotInType.SPL.ShowNoInt = PanelObjects(Index).ShowNoInt
+                    BAPlotFrm._plotInType.SpInParms.GraphicsInitType = 1
+                    BAPlotFrm._plotInType.SpInParms.PlotSubType = PanelObjects(Index).PlotSubType
+                    BAPlotFrm._plotInType.SpInParms.ShowNoInt = PanelObjects(Index).ShowNoInt
                     BAPlotFrm._plotInType.InString = CStr(PanelObjects(Index).V(0))
                     Try
-                        BAPlotFrm._plotInType.SPL.ShowRadiusPct = PanelObjects(Index).ShowRadiusPct
+                        BAPlotFrm._plotInType.SpInParms.ShowRadiusPct = PanelObjects(Index).ShowRadiusPct
                         GlobalSettings.IsSelectionActive = ((PanelObjects(Index).EditPlotDuringRunIndex) > 0)
                         If GlobalSettings.IsSelectionActive Then GlobalSettings.IsPrinting = CType(PanelObjects(PanelObjects(Index).EditPlotDuringRunIndex).V(0), Boolean)
                         BAPlotFrm.ShowDialog()
@@ -577,7 +577,7 @@ Partial Public NotInheritable Class PanelFrm
 
                 Case Enums._FormType.QuantileBoxPlotFrm
                     Cursor.Current = Cursors.WaitCursor
-                    CFPlotFrm._plotInput.SPL.GraphicsInitType = 1
+                    CFPlotFrm._plotInput.ScatterParms.GraphicsInitType = 1
                     CFPlotFrm._plotInput.InString = CStr(PanelObjects(Index).V(0))
                     Try
                         GlobalSettings.IsSelectionActive = ((PanelObjects(Index).EditPlotDuringRunIndex) > 0)
