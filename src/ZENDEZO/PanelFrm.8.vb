@@ -1114,7 +1114,7 @@ RepeatProcedure:
                         StyleMapper.AppendText2(RichTextBox_Notes, StringTable.ReadString(291666))
                         ' Logged once per call, after the last group, and only on the success
                         ' path. Failed, cancelled and restore-view runs are not logged.
-                        GlobalSettings.CurrentLicenseInfo.ErrorLog.LogProcedure(LogCodes.Category.ProcedureRun, ProcIdNum)
+                        GlobalSettings.CurrentLicenseInfo.ErrorLog.Record(ErrorCodes.ErrorCategory.ProcedureRun, ProcIdNum)
                     End If
 
                     ' Runs on every outcome path inside this block, matching the BeginUpdate
