@@ -23,7 +23,7 @@ Public NotInheritable Class GroupByFrm
         ColumnList.Items.Clear()
         For col = 1 To GlobalSettings.FirstRowIndex
             wasGrouped(col) = grid._groupBy.NumGroupByColumns > 0 AndAlso grid._groupBy.inGroupByColumns.Contains(col)
-            ColumnList.Items.Add(GlobalSettings.ColumnNames(col), wasGrouped(col))
+            ColumnList.Items.Add(GlobalSettings.ColumnNames(col) & "", wasGrouped(col))
         Next
 
         If ShowDialog(owner) = DialogResult.OK Then
