@@ -23,7 +23,7 @@ Partial Public NotInheritable Class PanelFrm
         ' Or evaluates both sides. Only a licensed project or one in the plain Trial state may
         ' run. Every other licence state, including the expired ones, goes to the registration
         ' branch.
-        If GlobalSettings.CurrentProjectInfo.IsLicensed Or GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Trial Then
+        If GlobalSettings.CurrentProjectInfo.IsActive Or GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Trial Then
             If Not StopFlag Then 'make sure another procedure is not currently running
                 ' This exit happens before StopFlag is raised and before any guide, menu or output
                 ' state changes, so nothing has to be undone.
@@ -927,7 +927,7 @@ RepeatProcedure:
                             newProc.BuildGroupSequentialDesign(ProcIdNum, PanelObjects, Me)
                         Case 502
                             Dim newProc As New GSTwoProps
-                            newProc.RunAnalysis(ProcIdNum, PanelObjects, Me)
+                            newProc.GSTwoPropProcessPanels(ProcIdNum, PanelObjects, Me)
                         Case 503
                             Dim newProc As New GSTwoSurv
                             newProc.ComputeGroupSequential(ProcIdNum, PanelObjects, Me)
@@ -981,7 +981,7 @@ RepeatProcedure:
                             newProc.LoadPanelDesign(ProcIdNum, PanelObjects, Me)
                         Case 523
                             Dim newProc As New GSOneMeanTNI
-                            newProc.RunAnalysis(ProcIdNum, PanelObjects, Me)
+                            newProc.Report(ProcIdNum, PanelObjects, Me)
                         Case 524
                             Dim newProc As New GSOneMeanTSM
                             newProc.BuildGroupSequentialDesign(ProcIdNum, PanelObjects, Me)
@@ -993,7 +993,7 @@ RepeatProcedure:
                             newProc.LoadDesignParameters(ProcIdNum, PanelObjects, Me)
                         Case 527
                             Dim newProc As New GSOnePropSM
-                            newProc.RunAnalysis(ProcIdNum, PanelObjects, Me)
+                            newProc.PowerDesignGSOnePropSM(ProcIdNum, PanelObjects, Me)
                         Case 528
                             Dim newProc As New GSTwoPoissons
                             newProc.BuildStageDesign(ProcIdNum, PanelObjects, Me)
@@ -1020,7 +1020,7 @@ RepeatProcedure:
                             newProc.ComputeSurvivalDesign(ProcIdNum, PanelObjects, Me)
                         Case 536
                             Dim newProc As New GSOneSurvSM
-                            newProc.RunAnalysis(ProcIdNum, PanelObjects, Me)
+                            newProc.SMBtn(ProcIdNum, PanelObjects, Me)
                         Case 537
                             Dim newProc As New PanelExporter
                             newProc.ExportPanel(ProcIdNum, PanelObjects, Me)
@@ -1114,7 +1114,7 @@ RepeatProcedure:
                         StyleMapper.AppendText2(RichTextBox_Notes, StringTable.ReadString(291666))
                         ' Logged once per call, after the last group, and only on the success
                         ' path. Failed, cancelled and restore-view runs are not logged.
-                        GlobalSettings.CurrentLicenseInfo.ErrorLog.LogProcedure(LogCodes.Category.ProcedureRun, ProcIdNum)
+                        GlobalSettings.CurrentLicenseInfo.ErrorLog.Record(ErrorCodes.ErrorCategory.ProcedureRun, ProcIdNum)
                     End If
 
                     ' Runs on every outcome path inside this block, matching the BeginUpdate
@@ -1160,15 +1160,15 @@ RepeatProcedure:
                     ' for values outside its range. The message text and caption are built from
                     ' string table entries around the source file path.
                     MessageBox.Show(StringTable.ReadString(291709) & GlobalSettings.SourceFilePath & StringTable.ReadString(291720) &
-                                    DateTime.FromOADate(GlobalSettings.CurrentProjectInfo.ExpireDate).ToShortDateString() & StringTable.ReadString(201514), GlobalSettings.SourceFilePath &
+                                    DateTime.FromOADate(GlobalSettings.CurrentProjectInfo.ExpirationDate).ToShortDateString() & StringTable.ReadString(201514), GlobalSettings.SourceFilePath &
                                     StringTable.ReadString(291761), MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Case Licensing.myLicense.Licensed_ExpiredStudent
                     MessageBox.Show(StringTable.ReadString(291709) & GlobalSettings.SourceFilePath & StringTable.ReadString(291814) &
-                                    DateTime.FromOADate(GlobalSettings.CurrentProjectInfo.ExpireDate).ToShortDateString() & StringTable.ReadString(201514), GlobalSettings.SourceFilePath &
+                                    DateTime.FromOADate(GlobalSettings.CurrentProjectInfo.ExpirationDate).ToShortDateString() & StringTable.ReadString(201514), GlobalSettings.SourceFilePath &
                                     StringTable.ReadString(291761), MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Case Licensing.myLicense.Licensed_ExpiredStudentLab
                     MessageBox.Show(StringTable.ReadString(291709) & GlobalSettings.SourceFilePath & StringTable.ReadString(291871) &
-                                    DateTime.FromOADate(GlobalSettings.CurrentProjectInfo.ExpireDate).ToShortDateString() & StringTable.ReadString(201514), GlobalSettings.SourceFilePath &
+                                    DateTime.FromOADate(GlobalSettings.CurrentProjectInfo.ExpirationDate).ToShortDateString() & StringTable.ReadString(201514), GlobalSettings.SourceFilePath &
                                     StringTable.ReadString(291761), MessageBoxButtons.OK, MessageBoxIcon.Information)
                 ' This message shows LastOpenedIndex as text in place of an expiry date.
                 Case Licensing.myLicense.Trial_Expired30
