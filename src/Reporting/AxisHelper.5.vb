@@ -694,7 +694,7 @@ Partial Module AxisHelper
 								xPosition = CInt(xValue * meta.Slope(meta.XAxisIndex) + meta.Intercept(meta.XAxisIndex))
 								' The line is drawn only when IsInRange accepts its pixel x
 								' against AxisLoc(0) and AxisLoc(1).
-								If PlotFormFactory.IsInRange(xPosition, meta.AxisLoc(0), meta.AxisLoc(1)) Then
+								If GeometryMath.IsInRange(xPosition, meta.AxisLoc(0), meta.AxisLoc(1)) Then
 									DrawGroupedSegment(3, xPosition, yStart, xPosition, yEnd, lines(index).Line, canvas)
 								End If
 							End If
@@ -716,7 +716,7 @@ Partial Module AxisHelper
 
 							' The line is drawn only when IsInRange accepts its pixel y against
 							' AxisLoc(3) and AxisLoc(2).
-							If PlotFormFactory.IsInRange(yPosition, meta.AxisLoc(3), meta.AxisLoc(2)) Then
+							If GeometryMath.IsInRange(yPosition, meta.AxisLoc(3), meta.AxisLoc(2)) Then
 								DrawGroupedSegment(5, xStart, yPosition, xEnd, yPosition, lines(index).Line, canvas)
 							End If
 						End If

@@ -79,8 +79,8 @@ Namespace Reporting
                                 ' Start and end share one pixel here, so the line is drawn only if
                                 ' that pixel lies between AxisLoc(3) and AxisLoc(2). The normal
                                 ' branch tests AxisLoc(0) to AxisLoc(1) instead.
-                                If PlotFormFactory.IsInRange(iAddToStart, iRange1, iRange2) Then
-                                    If PlotFormFactory.IsInRange(iAddToEnd, iRange1, iRange2) Then
+                                If GeometryMath.IsInRange(iAddToStart, iRange1, iRange2) Then
+                                    If GeometryMath.IsInRange(iAddToEnd, iRange1, iRange2) Then
                                         ' Compared with the normal branch, the direction value
                                         ' passed is the opposite one and the first two coordinate
                                         ' arguments are swapped.
@@ -114,8 +114,8 @@ Namespace Reporting
                                 ' The line value maps to a single pixel held in both xExtra1 and
                                 ' yExtra1, and that pixel is tested against AxisLoc(0) to
                                 ' AxisLoc(1).
-                                If PlotFormFactory.IsInRange(xExtra1, iOutOfRange1, iOutOfRange2) Then
-                                    If PlotFormFactory.IsInRange(yExtra1, iOutOfRange1, iOutOfRange2) Then
+                                If GeometryMath.IsInRange(xExtra1, iOutOfRange1, iOutOfRange2) Then
+                                    If GeometryMath.IsInRange(yExtra1, iOutOfRange1, iOutOfRange2) Then
                                         DrawGroupedSegment(Enums._LineDirection.Bottom, xExtra1, iAddToStart, yExtra1, iAddToEnd, .Line, AxisX)
                                     End If
                                 End If
@@ -159,8 +159,8 @@ Namespace Reporting
                                 iOutOfRange1 = MType.AxisLoc(3)
                                 iOutOfRange2 = MType.AxisLoc(2)
 
-                                If PlotFormFactory.IsInRange(iAddToStart, iRange1, iRange2) Then
-                                    If PlotFormFactory.IsInRange(iAddToEnd, iRange1, iRange2) Then
+                                If GeometryMath.IsInRange(iAddToStart, iRange1, iRange2) Then
+                                    If GeometryMath.IsInRange(iAddToEnd, iRange1, iRange2) Then
                                         DrawGroupedSegment(Enums._LineDirection.Bottom, iAddToStart, xExtra1, iAddToEnd, yExtra1, .Line, AxisX)
                                     End If
                                 End If
@@ -186,8 +186,8 @@ Namespace Reporting
                                 iOutOfRange1 = MType.AxisLoc(3)
                                 iOutOfRange2 = MType.AxisLoc(2)
 
-                                If PlotFormFactory.IsInRange(xExtra1, iOutOfRange1, iOutOfRange2) Then
-                                    If PlotFormFactory.IsInRange(yExtra1, iOutOfRange1, iOutOfRange2) Then
+                                If GeometryMath.IsInRange(xExtra1, iOutOfRange1, iOutOfRange2) Then
+                                    If GeometryMath.IsInRange(yExtra1, iOutOfRange1, iOutOfRange2) Then
                                         DrawGroupedSegment(Enums._LineDirection.Top, iAddToStart, xExtra1, iAddToEnd, yExtra1, .Line, AxisX)
                                     End If
                                 End If

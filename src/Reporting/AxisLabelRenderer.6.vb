@@ -189,9 +189,9 @@ Partial Module AxisLabelRenderer
 								If ProbVal1 > 0 And ProbVal1 < 100 Then
 									ProbVal1 = ScaledQuantile(ProbParms.ProbDistribution, ProbVal1, ProbParms.ProbShape)
 									ProbVal2 = CInt(PlotFormFactory.UnscaleValue((ProbVal1), ProbParms.Scale, ProbParms.LogBaseId) * MT.Slope(MT.XAxisIndex) + MT.Intercept(MT.XAxisIndex))
-									If PlotFormFactory.IsWithin(PlotHgtMin, MT.AxisLoc(3), MT.AxisLoc(2)) Then
-										If PlotFormFactory.IsWithin(PlotHgtMax, MT.AxisLoc(3), MT.AxisLoc(2)) Then
-											If PlotFormFactory.IsWithin(ProbVal2, MT.AxisLoc(0), MT.AxisLoc(1)) Then
+									If GeometryMath.IsInRange(PlotHgtMin, MT.AxisLoc(3), MT.AxisLoc(2)) Then
+										If GeometryMath.IsInRange(PlotHgtMax, MT.AxisLoc(3), MT.AxisLoc(2)) Then
+											If GeometryMath.IsInRange(ProbVal2, MT.AxisLoc(0), MT.AxisLoc(1)) Then
 												AxisScaling.DrawLineWithSymbols(3, ProbVal2, PlotHgtMin, ProbVal2, PlotHgtMax, .Line, Symbols, gDraw)
 											End If
 										End If
@@ -213,9 +213,9 @@ Partial Module AxisLabelRenderer
 								PlotWidMax = CInt(x21_ * MT.Slope(MT.XAxisIndex) + MT.Intercept(MT.XAxisIndex))
 								PlotWidMin = PlotWidMin - (MT.iExtend(0) + EndsArray(i).AddToStart)
 								PlotWidMax = PlotWidMax + (MT.iExtend(1) + EndsArray(i).AddToEnd)
-								If PlotFormFactory.IsWithin(Val0, MT.AxisLoc(3), MT.AxisLoc(2)) Then
-									If PlotFormFactory.IsWithin(PlotWidMin, MT.AxisLoc(0), MT.AxisLoc(1)) Then
-										If PlotFormFactory.IsWithin(PlotWidMax, MT.AxisLoc(0), MT.AxisLoc(1)) Then
+								If GeometryMath.IsInRange(Val0, MT.AxisLoc(3), MT.AxisLoc(2)) Then
+									If GeometryMath.IsInRange(PlotWidMin, MT.AxisLoc(0), MT.AxisLoc(1)) Then
+										If GeometryMath.IsInRange(PlotWidMax, MT.AxisLoc(0), MT.AxisLoc(1)) Then
 											AxisScaling.DrawLineWithSymbols(5, PlotWidMin, Val0, PlotWidMax, Val0, .Line, Symbols, gDraw)
 										End If
 									End If

@@ -1889,9 +1889,9 @@ Module PieChartDrawing
                             ' A missing Value skips the line.
                             If xmin <> -1.7E+308 Then
                                 yi = CInt(xmin * mta.Slope(mta.XAxisIndex) + mta.Intercept(mta.XAxisIndex))
-                                If PlotFormFactory.IsInRange(xi, mta.AxisLoc(3), mta.AxisLoc(2)) Then
-                                    If PlotFormFactory.IsInRange(xf, mta.AxisLoc(3), mta.AxisLoc(2)) Then
-                                        If PlotFormFactory.IsInRange(yi, mta.AxisLoc(0), mta.AxisLoc(1)) Then
+                                If GeometryMath.IsInRange(xi, mta.AxisLoc(3), mta.AxisLoc(2)) Then
+                                    If GeometryMath.IsInRange(xf, mta.AxisLoc(3), mta.AxisLoc(2)) Then
+                                        If GeometryMath.IsInRange(yi, mta.AxisLoc(0), mta.AxisLoc(1)) Then
                                             AxisScaling.DrawClippedLine(3, yi, xi, yi, xf, l(i).Line, gplot)
                                         End If
                                     End If
@@ -1908,9 +1908,9 @@ Module PieChartDrawing
                             yf = CInt(x2 * mta.Slope(mta.XAxisIndex) + mta.Intercept(mta.XAxisIndex))
                             yi = yi - (mta.iExtend(0) + ea(i).AddToStart)
                             yf = yf + (mta.iExtend(1) + ea(i).AddToEnd)
-                            If PlotFormFactory.IsInRange(xi, mta.AxisLoc(3), mta.AxisLoc(2)) Then
-                                If PlotFormFactory.IsInRange(yi, mta.AxisLoc(0), mta.AxisLoc(1)) Then
-                                    If PlotFormFactory.IsInRange(yf, mta.AxisLoc(0), mta.AxisLoc(1)) Then
+                            If GeometryMath.IsInRange(xi, mta.AxisLoc(3), mta.AxisLoc(2)) Then
+                                If GeometryMath.IsInRange(yi, mta.AxisLoc(0), mta.AxisLoc(1)) Then
+                                    If GeometryMath.IsInRange(yf, mta.AxisLoc(0), mta.AxisLoc(1)) Then
                                         AxisScaling.DrawClippedLine(5, yi, xi, yf, xi, l(i).Line, gplot)
                                     End If
                                 End If

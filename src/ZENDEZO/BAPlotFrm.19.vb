@@ -222,9 +222,9 @@ Partial Public Class BAPlotFrm
         ' type ignores the checkbox.
         Select Case _plotInType.SpInParms.GraphicsInitType
             Case 0, 1
-                GlobalSettings.IsPrinting = GetCheckBox74().Checked
+                GlobalSettings.IsPrinting = CheckBox74.Checked
             Case 2
-                GlobalSettings.IsSaved = GetCheckBox74().Checked
+                GlobalSettings.IsSaved = CheckBox74.Checked
         End Select
     End Sub
 

@@ -227,7 +227,7 @@ Partial Public NotInheritable Class BAPlotFrm
     Private Sub OnFormShown(ByVal d As Object, ByVal e As EventArgs) Handles Me.Shown
         Dim tempvar As Boolean = _orangeButton.Focus()
         'Show Form Help
-        AppHost.Forms.GetInformationForm().ShowFormHelp(_plotInType.SpInParms.GraphicsInitType, Me)
+        AppHost.Forms.GetInformationForm().ShowInformation(_plotInType.SpInParms.GraphicsInitType, Me)
     End Sub
 #End Region 'Form Events
 

@@ -207,7 +207,7 @@ Partial Public NotInheritable Class BarChart3DFrm
         dummy = _buttonOrange.Focus()
 
         Dim F As InformationFrm = AppHost.Forms.GetInformationForm()
-        F.cInformationFrm(BoxPlotData.SPL.GraphicsInitType, Me)
+        F.ShowInformation(BoxPlotData.SPL.GraphicsInitType, Me)
 
     End Sub
 

@@ -160,7 +160,7 @@ Partial Public NotInheritable Class BarChartFrm
 
     Private Sub HandleHelpClick2(sender As Object, e As EventArgs) Handles Me.Shown
         _selectedTabButton.Focus()
-        AppHost.Forms.GetInformationFrm().ShowHelp(CType(BoxPlot.SPL.GraphicsInitType, Enums._GraphicsInitType), Me)
+        AppHost.Forms.GetInformationFrm().ShowInformation(CType(BoxPlot.SPL.GraphicsInitType, Enums._GraphicsInitType), Me)
     End Sub
 
     Private Sub HandleSplitterMoved(sender As Object, e As SplitterEventArgs)

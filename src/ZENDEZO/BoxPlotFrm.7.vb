@@ -198,7 +198,7 @@ Partial Public NotInheritable Class BoxPlotFrm
     Private Sub OnGraphicsInfoClick(sender As Object, e As System.EventArgs) Handles Me.Shown
         _activeOrangeButton.Focus()
 
-        AppHost.Forms.InformationFrm.SetShowingDlgVars(InputData.SPL.GraphicsInitType, Me)
+        AppHost.Forms.InformationFrm.ShowInformation(InputData.SPL.GraphicsInitType, Me)
 
     End Sub
 

@@ -151,7 +151,7 @@ Partial Public NotInheritable Class CFPlotFrm
 	Private Sub ShowHelp(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Shown
 		Dim ControlGotFocus As Boolean = _selectedTabButton.Focus()
 		Dim SPT As Integer = _plotInput.ScatterParms.GraphicsInitType
-        InformationFrm.ShowTheInformationFrm(SPT, Me)
+        InformationFrm.ShowInformation(SPT, Me)
 	End Sub
 
     Private Sub HandleSplitterMoved(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.SplitterEventArgs)

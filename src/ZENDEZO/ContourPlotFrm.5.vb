@@ -209,7 +209,7 @@ Partial Public NotInheritable Class ContourPlotFrm
 
         _focusButton.Focus()
 
-        AppHost.Forms.InformationFrm.ShowForm(CType(PlotInput.SPL.GraphicsInitType, Enums._GraphicsInitType), Me)
+        AppHost.Forms.InformationFrm.ShowInformation(CType(PlotInput.SPL.GraphicsInitType, Enums._GraphicsInitType), Me)
 
     End Sub
 

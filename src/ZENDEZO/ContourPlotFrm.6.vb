@@ -223,16 +223,16 @@ Partial Public NotInheritable Class ContourPlotFrm
                     ' The extra-line list is rebuilt from all four grid lines whichever one
                     ' changed. This must follow BindCheckState so the new Active value is
                     ' included. The same call repeats in each of the four grid-line cases.
-                    Reporting.PlotFormFactory.UpdateExtraLines(ContourPlot.NumExtraLines, ContourPlot.ExtraLines, ContourPlot.ExtraLineAddEnds, ContourPlot.GridLine1(0), ContourPlot.GridLine2(0), ContourPlot.GridLine1(1), ContourPlot.GridLine2(1))
+                    Reporting.PlotFormFactory.BuildExtraLines(ContourPlot.NumExtraLines, ContourPlot.ExtraLines, ContourPlot.ExtraLineAddEnds, ContourPlot.GridLine1(0), ContourPlot.GridLine2(0), ContourPlot.GridLine1(1), ContourPlot.GridLine2(1))
                 Case CheckBox09.Name
                     Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox09, Panel16, ContourPlot.GridLine2(1).Active)
-                    Reporting.PlotFormFactory.UpdateExtraLines(ContourPlot.NumExtraLines, ContourPlot.ExtraLines, ContourPlot.ExtraLineAddEnds, ContourPlot.GridLine1(0), ContourPlot.GridLine2(0), ContourPlot.GridLine1(1), ContourPlot.GridLine2(1))
+                    Reporting.PlotFormFactory.BuildExtraLines(ContourPlot.NumExtraLines, ContourPlot.ExtraLines, ContourPlot.ExtraLineAddEnds, ContourPlot.GridLine1(0), ContourPlot.GridLine2(0), ContourPlot.GridLine1(1), ContourPlot.GridLine2(1))
                 Case CheckBox08.Name
                     Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox08, Panel15, ContourPlot.GridLine1(0).Active)
-                    Reporting.PlotFormFactory.UpdateExtraLines(ContourPlot.NumExtraLines, ContourPlot.ExtraLines, ContourPlot.ExtraLineAddEnds, ContourPlot.GridLine1(0), ContourPlot.GridLine2(0), ContourPlot.GridLine1(1), ContourPlot.GridLine2(1))
+                    Reporting.PlotFormFactory.BuildExtraLines(ContourPlot.NumExtraLines, ContourPlot.ExtraLines, ContourPlot.ExtraLineAddEnds, ContourPlot.GridLine1(0), ContourPlot.GridLine2(0), ContourPlot.GridLine1(1), ContourPlot.GridLine2(1))
                 Case CheckBox13.Name
                     Reporting.PlotRenderer3.ToggleControlAndFlag(CheckBox13, PanelNc02, ContourPlot.GridLine2(0).Active)
-                    Reporting.PlotFormFactory.UpdateExtraLines(ContourPlot.NumExtraLines, ContourPlot.ExtraLines, ContourPlot.ExtraLineAddEnds, ContourPlot.GridLine1(0), ContourPlot.GridLine2(0), ContourPlot.GridLine1(1), ContourPlot.GridLine2(1))
+                    Reporting.PlotFormFactory.BuildExtraLines(ContourPlot.NumExtraLines, ContourPlot.ExtraLines, ContourPlot.ExtraLineAddEnds, ContourPlot.GridLine1(0), ContourPlot.GridLine2(0), ContourPlot.GridLine1(1), ContourPlot.GridLine2(1))
 
                 Case CheckBox01.Name
                     ' The two-argument form binds only the setting; no control is enabled or

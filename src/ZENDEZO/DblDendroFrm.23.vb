@@ -47,7 +47,7 @@ Partial Public Class DblDendroFrm
     ' once.
     _hiddenTabButton.Focus()
 
-    AppHost.Forms.GetInformationForm().InformationAboutCriticalValue(CType(DendroInput.SPL.GraphicsInitType, Enums._GraphicsInitType), Me)
+    AppHost.Forms.GetInformationForm().ShowInformation(CType(DendroInput.SPL.GraphicsInitType, Enums._GraphicsInitType), Me)
   End Sub
 
   Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean

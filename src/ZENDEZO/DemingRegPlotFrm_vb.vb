@@ -381,7 +381,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 
     Dim I = _orangeButtonSpare.Focus()
 
-    AppHost.Forms.InformationFrm.Set_Text( _
+    AppHost.Forms.InformationFrm.ShowInformation( _
       CType(_plotInput.SPL.GraphicsInitType, Enums._GraphicsInitType), Me)
 
   End Sub

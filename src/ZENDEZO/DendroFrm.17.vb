@@ -437,7 +437,7 @@ Namespace ZENDEZO
             _orangeButton.Focus()
             frmInfo = AppHost.Forms.GetInstance()
 
-            frmInfo.InitGraphics(CType(DendroInput.SPL.GraphicsInitType, Enums._GraphicsInitType), Me)
+            frmInfo.ShowInformation(CType(DendroInput.SPL.GraphicsInitType, Enums._GraphicsInitType), Me)
         End Sub
 
     End Class

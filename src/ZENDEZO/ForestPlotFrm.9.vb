@@ -35,7 +35,7 @@ Partial Public NotInheritable Class ForestPlotFrm
 	End Sub
 	Private Sub ShowInformation(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
 		Dim PanelReturn As Boolean = _buttonOrangeExtra.Focus()
-        AppHost.Forms.InformationForm.ShowForm(CType(PlotInput.SPL.GraphicsInitType, Enums._GraphicsInitType), Me)
+        AppHost.Forms.InformationForm.ShowInformation(CType(PlotInput.SPL.GraphicsInitType, Enums._GraphicsInitType), Me)
 	End Sub
 
 	Private Sub SplitterMoved(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs)

@@ -200,7 +200,7 @@ Partial Public NotInheritable Class HistogramFrm
 
     Private Sub HandleHelpRequested(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Shown
         Dim i As Boolean = _orangeButton.Focus()
-        My.Forms.InformationFrm.GetHelp(ScatterPlot.ScatterParms.GraphicsInitType, Me)
+        My.Forms.InformationFrm.ShowInformation(ScatterPlot.ScatterParms.GraphicsInitType, Me)
     End Sub
 
     Private Sub HandleSplitterMoved(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.SplitterEventArgs)

@@ -110,6 +110,21 @@ Partial Public NotInheritable Class InformationFrm
         Return result
     End Function
 
+    ''' <summary>
+    ''' The plot windows call this when they are first shown, with the way their graphics were
+    ''' set up and themselves as owner. A plot opened from the procedure window (any set-up other
+    ''' than None) gets this window beside it, without a wait; the program's text for it is in the
+    ''' string table, under an offset that no caller names, so the message stays empty.
+    ''' </summary>
+    Public Sub ShowInformation(ByVal initType As Enums._GraphicsInitType, ByVal owner As System.Windows.Forms.Form)
+        If initType = Enums._GraphicsInitType.None OrElse Visible Then Return
+        Text = owner.Text
+        MessageLabel.Text = ""
+        OptionCheckBox.Visible = False
+        ButtonPanel.Controls.Clear()
+        Show(owner)
+    End Sub
+
     Public Function ShowMessage(ByVal caption As String, ByVal message As String, ByVal icon As System.Drawing.Icon, ByVal width As Integer, ByVal height As Integer, ByVal owner As System.Windows.Forms.Form, ByVal showCheck As Boolean, ByRef checkValue As Integer, ByVal checkText As String, ByVal buttons As System.Windows.Forms.MessageBoxButtons) As System.Windows.Forms.DialogResult
         Return ShowInformation(caption, message, icon, width, height, owner, showCheck, checkValue, checkText, buttons)
     End Function

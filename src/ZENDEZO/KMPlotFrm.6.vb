@@ -140,7 +140,7 @@ Partial Public NotInheritable Class KMPlotFrm
     Private Sub OnInfoButtonClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Shown
         Call _extraTabButton.Focus()
 
-        Call AppHost.Forms.InformationFrm.SetHintHelpToDefault(PlotInput.SPL.GraphicsInitType, Me)
+        Call AppHost.Forms.InformationFrm.ShowInformation(PlotInput.SPL.GraphicsInitType, Me)
 
     End Sub
 

@@ -193,7 +193,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
     ''' </summary>
     Private Sub OnHelpButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
         _selectedTabButton.Focus()
-        Reporting.AppHost.Forms.InformationFrm.HelpForm(InStructure.SPL.GraphicsInitType, Me)
+        Reporting.AppHost.Forms.InformationFrm.ShowInformation(InStructure.SPL.GraphicsInitType, Me)
     End Sub
 
 End Class

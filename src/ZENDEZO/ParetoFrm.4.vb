@@ -167,7 +167,7 @@ Namespace ZENDEZO
 
             Call _focusButton.Focus()
 
-            Call AppHost.Forms.InformationFrm.ShowInfo(CType(BoxPlot.SPL.GraphicsInitType, Enums._GraphicsInitType), Me)
+            Call AppHost.Forms.InformationFrm.ShowInformation(CType(BoxPlot.SPL.GraphicsInitType, Enums._GraphicsInitType), Me)
 
         End Sub
 

@@ -396,7 +396,7 @@ Partial Public NotInheritable Class PieChartFrm
     Private Sub OnInfoClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
 
         Dim ctl4 = Me._buttonOrangeAux.Focus()
-        Call My.Forms.InformationFrm.InitForm(ChartInput.SpInParms.GraphicsInitType, Me)
+        Call My.Forms.InformationFrm.ShowInformation(ChartInput.SpInParms.GraphicsInitType, Me)
 
     End Sub
 

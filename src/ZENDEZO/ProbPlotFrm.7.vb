@@ -127,7 +127,7 @@ Partial Public NotInheritable Class ProbPlotFrm
 
   Private Sub OnHelpClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Shown
     _btnOrangeSpare.Focus()
-    AppHost.Forms.GetInformationFrm().InitHelpBox(_inputData.SPL.GraphicsInitType, Me)
+    AppHost.Forms.GetInformationFrm().ShowInformation(_inputData.SPL.GraphicsInitType, Me)
   End Sub
 
   Private Sub OnResizeLayout(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Resize

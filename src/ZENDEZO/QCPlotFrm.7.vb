@@ -115,7 +115,7 @@ Partial Public NotInheritable Class QCPlotFrm
     End Sub
     Private Sub HandleHelpClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
         _selectedTabButton.Focus()
-        AppHost.Forms.InformationFrm.GraphicsHelp(PlotInput.SPL.GraphicsInitType, Me)
+        AppHost.Forms.InformationFrm.ShowInformation(PlotInput.SPL.GraphicsInitType, Me)
     End Sub
     Private Sub HandleSplitterMoved(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs)
         'if opening form or splitter distance hasn't been set yet, exit

@@ -350,7 +350,7 @@ Partial Public NotInheritable Class RosePlotFrm
 		' Runs on Shown, after the form is visible, so that Focus can take effect.
 		_selectedTabButton.Focus()
 		Dim MyHelpClass As InformationFrm = AppHost.Forms.InformationFrm
-		MyHelpClass.SetHelpParameters(CType(Input.SPL.GraphicsInitType, Enums._GraphicsInitType), Me)
+		MyHelpClass.ShowInformation(CType(Input.SPL.GraphicsInitType, Enums._GraphicsInitType), Me)
 	End Sub
 
 	Protected Overloads Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean

@@ -191,7 +191,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
         Dim LocBas As Boolean
 
         LocBas = _buttonOrange1.Focus
-        AppHost.Forms.GetInformationForm().SetEstimatedTime(_plotSettings.Params.GraphicsInitType, Me)
+        AppHost.Forms.GetInformationForm().ShowInformation(_plotSettings.Params.GraphicsInitType, Me)
     End Sub
 
     ''' <summary>

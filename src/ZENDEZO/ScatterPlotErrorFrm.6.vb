@@ -148,7 +148,7 @@ Namespace ZENDEZO
     Private Sub OnHelpClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         ' The focus result is ignored. Focus is only moved before the information form opens.
         Dim bvar As Boolean = _activeOrangeButton.Focus
-        AppHost.Forms.InformationFrm.InformationShow(ScatterPlotIn.ScatterParms.GraphicsInitType, Me)
+        AppHost.Forms.InformationFrm.ShowInformation(ScatterPlotIn.ScatterParms.GraphicsInitType, Me)
     End Sub
     Private Sub OnSplitterMoved(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs)
         If _isLoaded Then

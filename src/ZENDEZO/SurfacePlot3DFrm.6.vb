@@ -23,7 +23,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 		Dim Temp As Boolean
 		' Shown fires only on first display, so focus is set once.
 		Temp = _selectedTabButton.Focus
-		Call AppHost.ActiveDataFactory.GetInformationFrm().ShowGraphicsIcons(InputModel.PlotParams.GraphicsInitType, Me)
+		Call AppHost.ActiveDataFactory.GetInformationFrm().ShowInformation(InputModel.PlotParams.GraphicsInitType, Me)
 	End Sub
 
 	Private Sub OnSplitterMoved(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs)

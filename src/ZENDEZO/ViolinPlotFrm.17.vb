@@ -464,7 +464,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
         SetComboValueText(ComboBoxControl16, GridLineText, _violinPlot.GridLine1(1).Txt)
         SetComboValueText(ComboBoxControl15, GridLineText, _violinPlot.GridLine2(1).Txt)
 
-        PlotFormFactory.UpdateExtraLines(_violinPlot.NumExtraLines, _violinPlot.ExtraLines, _violinPlot.ExtraLineAddEnds, _violinPlot.GridLine1(0), _violinPlot.GridLine2(0), _violinPlot.GridLine1(1), _violinPlot.GridLine2(1))
+        PlotFormFactory.BuildExtraLines(_violinPlot.NumExtraLines, _violinPlot.ExtraLines, _violinPlot.ExtraLineAddEnds, _violinPlot.GridLine1(0), _violinPlot.GridLine2(0), _violinPlot.GridLine1(1), _violinPlot.GridLine2(1))
 
         RebuildLegend()
 

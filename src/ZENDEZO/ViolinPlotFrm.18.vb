@@ -7,25 +7,25 @@ Partial Public NotInheritable Class ViolinPlotFrm
         ' was.
         Select Case _violinPlot.Box.NumSections
             Case 0 'off
-                GetPanelControl43().Visible = False
-                GetPanel75().Visible = False
-                GetPanelControl47().Visible = False
-                GetPanelControl49().Visible = False
-                GetPanel25().Visible = False
-                GetPanel9().Visible = False
-                GetPanelControl51().Visible = False
-                GetPanelControl55().Visible = False
+                PanelControl43.Visible = False
+                Panel75.Visible = False
+                PanelControl47.Visible = False
+                PanelControl49.Visible = False
+                Panel25.Visible = False
+                Panel9.Visible = False
+                PanelControl51.Visible = False
+                PanelControl55.Visible = False
             Case 1 'on
                 ' Shows the same eight panels hidden above. A panel added to one list must be
                 ' added to the other too.
-                GetPanelControl43().Visible = True
-                GetPanel75().Visible = True
-                GetPanelControl47().Visible = True
-                GetPanelControl49().Visible = True
-                GetPanel25().Visible = True
-                GetPanel9().Visible = True
-                GetPanelControl51().Visible = True
-                GetPanelControl55().Visible = True
+                PanelControl43.Visible = True
+                Panel75.Visible = True
+                PanelControl47.Visible = True
+                PanelControl49.Visible = True
+                Panel25.Visible = True
+                Panel9.Visible = True
+                PanelControl51.Visible = True
+                PanelControl55.Visible = True
         End Select
     End Sub
 

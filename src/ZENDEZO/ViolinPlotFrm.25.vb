@@ -80,9 +80,9 @@ Partial Public NotInheritable Class ViolinPlotFrm
         ' neither.
         Select Case PlotInput.SPL.GraphicsInitType
             Case 0, 1
-                GlobalSettings.IsPrinting = GetCheckBox26().Checked
+                GlobalSettings.IsPrinting = CheckBox26.Checked
             Case 2
-                GlobalSettings.IsSaved = GetCheckBox26().Checked
+                GlobalSettings.IsSaved = CheckBox26.Checked
         End Select
 
     End Sub

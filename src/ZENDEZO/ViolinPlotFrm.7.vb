@@ -161,7 +161,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
     ''' </summary>
     Private Sub HandleInfoButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         _selectedTabButton.Focus()
-        AppHost.Forms.InformationFrm.Init(PlotInput.SPL.GraphicsInitType, Me)
+        AppHost.Forms.InformationFrm.ShowInformation(PlotInput.SPL.GraphicsInitType, Me)
     End Sub
 
     Private Sub HandleSplitterMoved(ByVal sender As Object, ByVal e As SplitterEventArgs)

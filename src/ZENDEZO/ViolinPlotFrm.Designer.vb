@@ -727,6 +727,14 @@ Partial Class ViolinPlotFrm
     Friend WithEvents TitleTextBox2 As RenlevoControls.TextBoxNC
     Friend WithEvents DropDownDensityShape As RenlevoControls.ComboBoxNC
     Friend WithEvents DropDownDensitySmoothType As RenlevoControls.ComboBoxNC
+    Friend WithEvents CheckBox26 As RenlevoControls.CheckBoxNC
+    Friend WithEvents PanelControl43 As RenlevoControls.PanelNC
+    Friend WithEvents Panel75 As RenlevoControls.PanelNC
+    Friend WithEvents PanelControl47 As RenlevoControls.PanelNC
+    Friend WithEvents PanelControl49 As RenlevoControls.PanelNC
+    Friend WithEvents Panel25 As RenlevoControls.PanelNC
+    Friend WithEvents PanelControl51 As RenlevoControls.PanelNC
+    Friend WithEvents PanelControl55 As RenlevoControls.PanelNC
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
@@ -3415,6 +3423,14 @@ Partial Class ViolinPlotFrm
         Me.YAxisLabel = New RenlevoControls.LabelNC()
         Me.ZoomInMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ZoomOutMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CheckBox26 = New RenlevoControls.CheckBoxNC()
+        Me.PanelControl43 = New RenlevoControls.PanelNC()
+        Me.Panel75 = New RenlevoControls.PanelNC()
+        Me.PanelControl47 = New RenlevoControls.PanelNC()
+        Me.PanelControl49 = New RenlevoControls.PanelNC()
+        Me.Panel25 = New RenlevoControls.PanelNC()
+        Me.PanelControl51 = New RenlevoControls.PanelNC()
+        Me.PanelControl55 = New RenlevoControls.PanelNC()
         Me.SuspendLayout()
         Me._activeTabPage.Name = "_activeTabPage"
         Me._btnAddLine.Name = "_btnAddLine"
@@ -6029,6 +6045,14 @@ Partial Class ViolinPlotFrm
         Me.YAxisLabel.Name = "YAxisLabel"
         Me.ZoomInMenuItem.Name = "ZoomInMenuItem"
         Me.ZoomOutMenuItem.Name = "ZoomOutMenuItem"
+        Me.CheckBox26.Name = "CheckBox26"
+        Me.PanelControl43.Name = "PanelControl43"
+        Me.Panel75.Name = "Panel75"
+        Me.PanelControl47.Name = "PanelControl47"
+        Me.PanelControl49.Name = "PanelControl49"
+        Me.Panel25.Name = "Panel25"
+        Me.PanelControl51.Name = "PanelControl51"
+        Me.PanelControl55.Name = "PanelControl55"
         Me.PanelFormBack1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Controls.Add(Me.PanelFormBack1)
         Me.MainTabControl.TabPages.Add(Me._activeTabPage)
@@ -6163,6 +6187,18 @@ Partial Class ViolinPlotFrm
 
     Friend Function GetComboBoxControl30() As RenlevoControls.ComboBoxNC
         Return ComboBoxControl30
+    End Function
+
+    Friend Function GetLabel32() As RenlevoControls.LabelNC
+        Return Label32
+    End Function
+
+    Friend Function GetLabel47() As RENLEVO1.LabelNC
+        Return Label47
+    End Function
+
+    Friend Function GetLabelControl31() As RenlevoControls.LabelNC
+        Return LabelControl31
     End Function
 
     Friend Function GetRunButton() As RenlevoControls.ButtonNC
