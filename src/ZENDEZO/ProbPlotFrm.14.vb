@@ -59,7 +59,7 @@ Partial Public NotInheritable Class ProbPlotFrm
             Dim Num As Integer
             ' Line is addressed one past the selector position, so the first entry in
             ' LineDropSelList edits Line(1).
-            Num = LineDropSelList.SelectedIndex + 1
+            Num = GetCheckedListBox5().SelectedIndex + 1
             PlotRenderer3.DrawLinePreview(ListNum, LineDropSelButton, _probPlot.Line(Num).Line)
 
         End If
@@ -131,7 +131,7 @@ Partial Public NotInheritable Class ProbPlotFrm
             Dim Index As Integer
             ' Same one-based mapping as the preview handler. The number also goes into the dialog
             ' title, so selector index 1 shows 2.
-            Index = LineDropSelList.SelectedIndex + 1
+            Index = GetCheckedListBox5().SelectedIndex + 1
             _operationCode = 320
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(56013) + Index.ToString + StringTable.ReadString(55239) _
                                        , LineDropSelButton, _probPlot.Line(Index).Line, _probPlot.Line(Index).LineAddEnds, FormTypeIndex)

@@ -249,11 +249,11 @@ Partial Public NotInheritable Class ProbPlotFrm
 		SB.Value = Value
 	End Sub
 	Private Sub BindButton(ByRef SB As System.Windows.Forms.Button)
-		If _flagThree = False Then AddHandler SB.Click, AddressOf Me.btnClick
+		If _flagThree = False Then AddHandler SB.Click, AddressOf Me.ButtonClick
 	End Sub
 	Private Sub BindFillSplitButton(ByRef SB As SplitButton, ByRef FS As LegendStructures.FillStructure)
 		If _flagThree = False Then
-			AddHandler SB.ButtonClicked, AddressOf Me.bClicked
+			AddHandler SB.ButtonClicked, AddressOf Me.FillFromSplitBut_SelectionChanged
 			AddHandler SB.CustomButtonClicked, AddressOf Me.ApplyFillColor
 			AddHandler SB.GetWindowReady, AddressOf Me.PickButtonColor
 		End If
@@ -343,7 +343,7 @@ Partial Public NotInheritable Class ProbPlotFrm
 	End Sub
 	Private Sub BindLineGroupsButton(ByRef SB As SplitButton, ByRef LG As LegendStructures.LineGroupsStructure)
 		If _flagThree = False Then
-			AddHandler SB.GetWindowReady, AddressOf Me.GetWReady
+			AddHandler SB.GetWindowReady, AddressOf Me.AxisBackSplitButton_SelectionChanged
 			AddHandler SB.ButtonClicked, AddressOf Me.ApplyLineFormat_Click
 			AddHandler SB.CustomButtonClicked, AddressOf Me.ApplyLineLabel_Click
 		End If

@@ -151,18 +151,18 @@ Partial Public NotInheritable Class ProbPlotFrm
                     AxisHelper.EditTextFormat(BtnGroupEntry, _probPlot.Legend.GLab(Grp).TxT, "" & Grp.ToString & "", FormTypeIndex)
                 Case BtnTrendTitle.Name
                     _operationCode = 22
-                    AxisHelper.EditTextFormat(BtnTrendTitle, _probPlot.Legend.TLab(0).TxT, "" & TrendName & "", FormTypeIndex)
+                    AxisHelper.EditTextFormat(BtnTrendTitle, _probPlot.Legend.TLab(0).TxT, "" & _captionText & "", FormTypeIndex)
                 Case BtnTrendEntry.Name
                     _operationCode = 23
                     Dim Trend As Integer = _groupIndexMap(LstTrends.SelectedIndex + 1)
-                    AxisHelper.EditTextFormat(BtnTrendEntry, _probPlot.Legend.TLab(Trend).TxT, "" & TrendName & "" & _labelTexts4(Trend) & "", FormTypeIndex)
+                    AxisHelper.EditTextFormat(BtnTrendEntry, _probPlot.Legend.TLab(Trend).TxT, "" & _captionText & "" & _labelTexts4(Trend) & "", FormTypeIndex)
                 Case BtnTrendTitleFont.Name
                     _operationCode = 24
-                    AxisHelper.EditTextLine(2, 3, "" & TrendName & "", _probPlot.Legend.TLab(0).TxT, FormTypeIndex)
+                    AxisHelper.EditTextLine(2, 3, "" & _captionText & "", _probPlot.Legend.TLab(0).TxT, FormTypeIndex)
                 Case BtnTrendEntryFont.Name
                     _operationCode = 25
                     Dim Trend As Integer = _groupIndexMap(LstTrends.SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, "" & TrendName & "" & _labelTexts4(Trend) & "", _probPlot.Legend.TLab(Trend).TxT, FormTypeIndex)
+                    AxisHelper.EditTextLine(2, 3, "" & _captionText & "" & _labelTexts4(Trend) & "", _probPlot.Legend.TLab(Trend).TxT, FormTypeIndex)
                 Case BtnVarTitle.Name
                     _operationCode = 26
                     AxisHelper.EditTextFormat(BtnVarTitle, _probPlot.Legend.VLab(0).TxT, "", FormTypeIndex)
@@ -206,7 +206,7 @@ Partial Public NotInheritable Class ProbPlotFrm
                 Case BtnTrendLegendTitleFont.Name
                     _operationCode = 38
                     Dim Trend As Integer = _groupIndexMap(LstTrends.SelectedIndex + 1)
-                    AxisHelper.EditTextLine(2, 3, "" & TrendName & "" & Trend.ToString & "", _probPlot.Legend.TLab(Trend).Title, FormTypeIndex)
+                    AxisHelper.EditTextLine(2, 3, "" & _captionText & "" & Trend.ToString & "", _probPlot.Legend.TLab(Trend).Title, FormTypeIndex)
                 Case BtnVarLegendTitle.Name
                     _operationCode = 39
                     Dim Var As Integer = _vLabIndexes(LstVars.SelectedIndex + 1)
@@ -227,81 +227,81 @@ Partial Public NotInheritable Class ProbPlotFrm
                     _operationCode = 201
                     ' The second-to-last argument is 0 for the vertical axes (0, 1) and 1 for the
                     ' horizontal axes (2, 3).
-                    LoadTickEdit(0, BtnTickV1Major, _probPlot.Axis(0).Line, _probPlot.Axis(0).TickMajor, "", 0, FormTypeIndex)
+                    AxisHelper.EditTickmarks(0, BtnTickV1Major, _probPlot.Axis(0).Line, _probPlot.Axis(0).TickMajor, "", 0, FormTypeIndex)
                 Case BtnTickV1Minor.Name
                     _operationCode = 202
-                    LoadTickEdit(0, BtnTickV1Minor, _probPlot.Axis(0).Line, _probPlot.Axis(0).TickMinor, "", 0, FormTypeIndex)
+                    AxisHelper.EditTickmarks(0, BtnTickV1Minor, _probPlot.Axis(0).Line, _probPlot.Axis(0).TickMinor, "", 0, FormTypeIndex)
                 Case BtnTickV2Major.Name
                     _operationCode = 203
-                    LoadTickEdit(0, BtnTickV2Major, _probPlot.Axis(1).Line, _probPlot.Axis(1).TickMajor, "", 0, FormTypeIndex)
+                    AxisHelper.EditTickmarks(0, BtnTickV2Major, _probPlot.Axis(1).Line, _probPlot.Axis(1).TickMajor, "", 0, FormTypeIndex)
                 Case BtnTickV2Minor.Name
                     _operationCode = 204
-                    LoadTickEdit(0, BtnTickV2Minor, _probPlot.Axis(1).Line, _probPlot.Axis(1).TickMinor, "", 0, FormTypeIndex)
+                    AxisHelper.EditTickmarks(0, BtnTickV2Minor, _probPlot.Axis(1).Line, _probPlot.Axis(1).TickMinor, "", 0, FormTypeIndex)
                 Case BtnTickH1Major.Name
                     _operationCode = 205
-                    LoadTickEdit(0, BtnTickH1Major, _probPlot.Axis(2).Line, _probPlot.Axis(2).TickMajor, "", 1, FormTypeIndex)
+                    AxisHelper.EditTickmarks(0, BtnTickH1Major, _probPlot.Axis(2).Line, _probPlot.Axis(2).TickMajor, "", 1, FormTypeIndex)
                 Case BtnTickH1Minor.Name
                     _operationCode = 206
-                    LoadTickEdit(0, BtnTickH1Minor, _probPlot.Axis(2).Line, _probPlot.Axis(2).TickMinor, "", 1, FormTypeIndex)
+                    AxisHelper.EditTickmarks(0, BtnTickH1Minor, _probPlot.Axis(2).Line, _probPlot.Axis(2).TickMinor, "", 1, FormTypeIndex)
                 Case BtnTickH2Major.Name
                     _operationCode = 207
-                    LoadTickEdit(0, BtnTickH2Major, _probPlot.Axis(3).Line, _probPlot.Axis(3).TickMajor, "", 1, FormTypeIndex)
+                    AxisHelper.EditTickmarks(0, BtnTickH2Major, _probPlot.Axis(3).Line, _probPlot.Axis(3).TickMajor, "", 1, FormTypeIndex)
                 Case BtnTickH2Minor.Name
                     _operationCode = 208
-                    LoadTickEdit(0, BtnTickH2Minor, _probPlot.Axis(3).Line, _probPlot.Axis(3).TickMinor, "", 1, FormTypeIndex)
+                    AxisHelper.EditTickmarks(0, BtnTickH2Minor, _probPlot.Axis(3).Line, _probPlot.Axis(3).TickMinor, "", 1, FormTypeIndex)
                 ' Both reset buttons of a pair run the same action and share one code.
                 Case BtnResetHorz1.Name, BtnResetHorz2.Name
                     _operationCode = 217
-                    ResetAxisPair(_probPlot.Axis(2), _probPlot.Axis(3), HorzSetting1, HorzSetting2, "", FormTypeIndex)
+                    AxisHelper.EditAxisNumberPosition(_probPlot.Axis(2), _probPlot.Axis(3), _counter11, _counter13, "", FormTypeIndex, False)
                 Case BtnResetVert1.Name, BtnResetVert2.Name
                     _operationCode = 218
-                    CreateLines(_probPlot.Axis(0), _probPlot.Axis(1), VertSetting1, VertSetting2, "", FormTypeIndex, False)
+                    AxisHelper.EditAxisNumberPosition(_probPlot.Axis(0), _probPlot.Axis(1), _counter12, _counter14, "", FormTypeIndex, False)
                 Case BtnMeta1.Name
                     _operationCode = 219
-                    SetMetaInfo(_probPlot.Meta, "", FormTypeIndex)
+                    PlotFormFactory.ShowAxisExtendDialog(_probPlot.Meta, "", FormTypeIndex)
                 ' Same editor and target as BtnMeta1; only the recorded code differs.
                 Case BtnMeta2.Name
                     _operationCode = 220
-                    SetMetaInfo(_probPlot.Meta, "", FormTypeIndex)
+                    PlotFormFactory.ShowAxisExtendDialog(_probPlot.Meta, "", FormTypeIndex)
                 Case BtnFormat1.Name
                     _operationCode = 230
-                    LoadFormatEdit("", _probPlot.Axis(0).Ref.Format, FormTypeIndex)
+                    AxisHelper.EditNumberFormat("", _probPlot.Axis(0).Ref.Format, FormTypeIndex)
                 Case BtnFormat2.Name
                     _operationCode = 231
-                    LoadFormatEdit("", _probPlot.Axis(1).Ref.Format, FormTypeIndex)
+                    AxisHelper.EditNumberFormat("", _probPlot.Axis(1).Ref.Format, FormTypeIndex)
                 Case BtnFormat3.Name
                     _operationCode = 232
-                    LoadFormatEdit("", _probPlot.Axis(2).Ref.Format, FormTypeIndex)
+                    AxisHelper.EditNumberFormat("", _probPlot.Axis(2).Ref.Format, FormTypeIndex)
                 Case BtnFormat4.Name
                     _operationCode = 233
-                    LoadFormatEdit("", _probPlot.Axis(3).Ref.Format, FormTypeIndex)
+                    AxisHelper.EditNumberFormat("", _probPlot.Axis(3).Ref.Format, FormTypeIndex)
                 Case BtnBoxVert.Name
                     _operationCode = 313
-                    LoadBoxEdit("", BtnBoxVert, _probPlot.BorderBoxVert, FormTypeIndex)
+                    PlotRenderer3.EditBorderBoxPlot("", BtnBoxVert, _probPlot.BorderBoxVert, FormTypeIndex)
                 Case BtnBoxHort.Name
                     _operationCode = 314
-                    LoadBoxEdit("", BtnBoxHort, _probPlot.BorderBoxHort, FormTypeIndex)
+                    PlotRenderer3.EditBorderBoxPlot("", BtnBoxHort, _probPlot.BorderBoxHort, FormTypeIndex)
                 Case BtnDotVert.Name
                     _operationCode = 315
-                    LoadDotEdit("", BtnDotVert, _probPlot.BorderDotVert, FormTypeIndex)
+                    PlotRenderer3.EditBorderDotPlot("", BtnDotVert, _probPlot.BorderDotVert, FormTypeIndex)
                 Case BtnDotHort.Name
                     _operationCode = 316
-                    LoadDotEdit("", BtnDotHort, _probPlot.BorderDotHort, FormTypeIndex)
+                    PlotRenderer3.EditBorderDotPlot("", BtnDotHort, _probPlot.BorderDotHort, FormTypeIndex)
                 Case BtnComment.Name
                     _operationCode = 321
                     AxisHelper.EditTextFormat(BtnComment, _probPlot.Labs.Comments(LstComments.SelectedIndex + 1), "", FormTypeIndex)
                 Case _btnHistoVert.Name
                     _operationCode = 324
-                    LoadHistoEdit("", _btnHistoVert, _probPlot.BorderHistoVert, FormTypeIndex)
+                    PlotRenderer3.EditBorderHisto("", _btnHistoVert, _probPlot.BorderHistoVert, FormTypeIndex)
                 Case _btnHistoHort.Name
                     _operationCode = 325
-                    LoadHistoEdit("", _btnHistoHort, _probPlot.BorderHistoHort, FormTypeIndex)
+                    PlotRenderer3.EditBorderHisto("", _btnHistoHort, _probPlot.BorderHistoHort, FormTypeIndex)
                 Case _btnDTraceVert.Name
                     _operationCode = 326
-                    LoadDTraceEdit("", _btnDTraceVert, _probPlot.BorderDTraceVert, FormTypeIndex)
+                    PlotRenderer3.EditBorderDTrace("", _btnDTraceVert, _probPlot.BorderDTraceVert, FormTypeIndex)
                 Case _btnDTraceHort.Name
                     _operationCode = 327
-                    LoadDTraceEdit("", _btnDTraceHort, _probPlot.BorderDTraceHort, FormTypeIndex)
+                    PlotRenderer3.EditBorderDTrace("", _btnDTraceHort, _probPlot.BorderDTraceHort, FormTypeIndex)
                 Case BtnDataLabel.Name
                     _operationCode = 461
                     AxisHelper.EditTextFormat(BtnDataLabel, _probPlot.DataLabel, "", FormTypeIndex)
@@ -312,17 +312,17 @@ Partial Public NotInheritable Class ProbPlotFrm
                     _operationCode = 600
                     ' Copied from the defaults before the editor opens, as the existing note says,
                     ' so MakeChart sees one value.
-                    _probPlot.Symbols.ShowRadiusPct = DefaultParms.SPL.ShowRadiusPct 'Set them all the same for MakeChart
-                    LoadSymbolEdit("Data Labels on Graph", _probPlot.Symbols, FormTypeIndex)
+                    _probPlot.Symbols.ShowRadiusPct = _inputData.SPL.ShowRadiusPct 'Set them all the same for MakeChart
+                    AxisHelper.ShowSymbolFormatDialog("Data Labels on Graph", _probPlot.Symbols, FormTypeIndex)
                 Case BtnRegLine.Name
                     _operationCode = 601
-                    LoadLineEdit("Regr Line", _probPlot.RegLine.Line, _probPlot.RegLine.LineAddEnds, True, "", Enums._SourceType.Symbols, SymbolLineDefault(_probPlot.Symbols), FormTypeIndex, False, 0)
+                    AxisHelper.ShowLineFormDialog("Regr Line", _probPlot.RegLine.Line, _probPlot.RegLine.LineAddEnds, True, "", Enums._SourceType.Symbols, AxisHelper.ToFillGroups(_probPlot.Symbols), FormTypeIndex, False, 0)
                 Case BtnResidLine.Name
                     _operationCode = 602
-                    LoadLineEdit("Residual Line", _probPlot.ResidLine.Line, _probPlot.ResidLine.LineAddEnds, True, "", Enums._SourceType.Symbols, SymbolLineDefault(_probPlot.Symbols), FormTypeIndex, False, 0)
+                    AxisHelper.ShowLineFormDialog("Residual Line", _probPlot.ResidLine.Line, _probPlot.ResidLine.LineAddEnds, True, "", Enums._SourceType.Symbols, AxisHelper.ToFillGroups(_probPlot.Symbols), FormTypeIndex, False, 0)
                 Case BtnCLInd.Name
                     _operationCode = 604
-                    LoadLineEdit("CL Ind", _probPlot.CLInd.Line, _probPlot.CLInd.LineAddEnds, True, "", Enums._SourceType.Symbols, SymbolLineDefault(_probPlot.Symbols), FormTypeIndex, False, 0)
+                    AxisHelper.ShowLineFormDialog("CL Ind", _probPlot.CLInd.Line, _probPlot.CLInd.LineAddEnds, True, "", Enums._SourceType.Symbols, AxisHelper.ToFillGroups(_probPlot.Symbols), FormTypeIndex, False, 0)
                 ' Line(1..NumLines) hold the plot lines. The new line spans the reference range of
                 ' axis 2 in X and axis 0 in Y, stored as strings.
                 Case BtnAddLine.Name 'Add to the Plot
@@ -356,7 +356,7 @@ Partial Public NotInheritable Class ProbPlotFrm
                         If Ctr < _probPlot.NumLines Then
                             _probPlot.Legend.VLab(Ctr) = CType(VLabSave(Ctr).Clone, LegendGroupType) 'Have to use VLabSave - Lab gets lost
                         Else
-                            NewTxtLines(3, _probPlot.NumLines, _probPlot.Legend.VLab(Ctr))
+                            PlotRenderer3.ConfigureLegendGroup(3, _probPlot.NumLines, _probPlot.Legend.VLab(Ctr))
                         End If
                         Element = Element + 1
                     Next
@@ -368,17 +368,17 @@ Partial Public NotInheritable Class ProbPlotFrm
                     Next
                     ' NumLines - 1 is the zero-based list position of the new line, the reverse of
                     ' the SelectedIndex + 1 used elsewhere.
-                    InitializeLines(_probPlot.NumLines - 1)
-                    InitializeLineDraws(_probPlot.NumLines - 1)
+                    PopulateLineList(_probPlot.NumLines - 1)
+                    PopulateLegendLabels(_probPlot.NumLines - 1)
                 Case BtnDeleteLine.Name 'Delete from the Plot
                     ' The delete is skipped while only one line exists, so at least one line
                     ' always remains. Only Line and VLab are touched here.
                     Dim Ctr As Integer = LstLines.SelectedIndex + 1
                     If _probPlot.NumLines > 1 And Ctr >= 0 Then 'Do we have more than one
-                        CopyOver(_probPlot.NumLines, Ctr, _probPlot.Line)
-                        CopyOver(_probPlot.Legend.NumVLab, Ctr, _probPlot.Legend.VLab)
-                        InitializeLines(_probPlot.NumLines - 1)
-                        InitializeLineDraws(_probPlot.NumLines - 1)
+                        PlotFormFactory.RemoveArrayItem(_probPlot.NumLines, Ctr, _probPlot.Line)
+                        PlotFormFactory.RemoveArrayItem(_probPlot.Legend.NumVLab, Ctr, _probPlot.Legend.VLab)
+                        PopulateLineList(_probPlot.NumLines - 1)
+                        PopulateLegendLabels(_probPlot.NumLines - 1)
                     End If
                 Case BtnAddComment.Name 'Add Cmt
                     ' Comments(1..NumComments). The new one copies the previous comment's format,
@@ -398,13 +398,13 @@ Partial Public NotInheritable Class ProbPlotFrm
                         ' new one reads "3".
                         .Text = "" & _probPlot.Labs.NumComments.ToString
                     End With
-                    InitializeTextComment(_probPlot.Labs.NumComments - 1)
+                    PopulateCommentList(_probPlot.Labs.NumComments - 1)
                 Case BtnDeleteComment.Name 'Delete Cmt
                     Dim Ctr As Integer = LstComments.SelectedIndex + 1
                     ' At least one comment always remains.
                     If _probPlot.Labs.NumComments > 1 And Ctr >= 0 Then 'Do we have more than one
-                        CopyOver(_probPlot.Labs.NumComments, Ctr, _probPlot.Labs.Comments)
-                        InitializeTextComment(Ctr - 1)
+                        PlotFormFactory.RemoveArrayItem(_probPlot.Labs.NumComments, Ctr, _probPlot.Labs.Comments)
+                        PopulateCommentList(Ctr - 1)
                     End If
                 Case BtnAddSymbol.Name 'Add Symbol
                     ' Ctr is the row selected before the add, not the new entry.
@@ -427,9 +427,9 @@ Partial Public NotInheritable Class ProbPlotFrm
                     ' SLab is kept one slot per symbol ref, with slot 0 as the title.
                     _probPlot.Legend.NumSLab = _probPlot.ExtraSymbols.NumRefs
                     ReDim Preserve _probPlot.Legend.SLab(_probPlot.ExtraSymbols.NumRefs)
-                    NewTxtLines(4, _probPlot.ExtraSymbols.NumRefs, _probPlot.Legend.SLab(_probPlot.ExtraSymbols.NumRefs))
-                    InitializeSymbolRef(Ctr) 'Initialize the new one.
-                    InitializeSymbolOption(_probPlot.ExtraSymbols.NumRefs)
+                    PlotRenderer3.ConfigureLegendGroup(4, _probPlot.ExtraSymbols.NumRefs, _probPlot.Legend.SLab(_probPlot.ExtraSymbols.NumRefs))
+                    PopulateSymbolGroupList(Ctr) 'Initialize the new one.
+                    PopulateRefSymbolList(_probPlot.ExtraSymbols.NumRefs)
                 Case BtnDeleteSymbol.Name 'Delete Symbol
                     Dim Ctr As Integer = LstSymbols.SelectedIndex + 1
                     Dim NumGroups As Integer = _probPlot.ExtraSymbols.NumGroups
@@ -441,13 +441,13 @@ Partial Public NotInheritable Class ProbPlotFrm
                         ' Set before the CopyOver calls so SLab is trimmed with the same count as
                         ' Ref.
                         _probPlot.Legend.NumSLab = _probPlot.ExtraSymbols.NumRefs
-                        CopyOver(_probPlot.ExtraSymbols.NumGroups, Ctr, _probPlot.ExtraSymbols.Group)
-                        CopyOver(_probPlot.ExtraSymbols.NumRefs, Ctr, _probPlot.ExtraSymbols.Ref)
+                        PlotFormFactory.RemoveArrayItem(_probPlot.ExtraSymbols.NumGroups, Ctr, _probPlot.ExtraSymbols.Group)
+                        PlotFormFactory.RemoveArrayItem(_probPlot.ExtraSymbols.NumRefs, Ctr, _probPlot.ExtraSymbols.Ref)
                         ' Value uses the group count read before any of these deletes began.
-                        CopyOver(NumGroups, Ctr, _probPlot.ExtraSymbols.Value)
-                        CopyOver(_probPlot.Legend.NumSLab, Ctr, _probPlot.Legend.SLab)
-                        InitializeSymbolRef(Element) 'Re-display what the symbol should be
-                        InitializeSymbolOption(Element)
+                        PlotFormFactory.RemoveArrayItem(NumGroups, Ctr, _probPlot.ExtraSymbols.Value)
+                        PlotFormFactory.RemoveArrayItem(_probPlot.Legend.NumSLab, Ctr, _probPlot.Legend.SLab)
+                        PopulateSymbolGroupList(Element) 'Re-display what the symbol should be
+                        PopulateRefSymbolList(Element)
                     End If
                 Case BtnGroupUp.Name
                     Dim Ctr As Integer = LstGroups.SelectedIndex + 1
@@ -457,12 +457,12 @@ Partial Public NotInheritable Class ProbPlotFrm
                         Case 0, 1
                             RedrawChart = False
                         Case Else
-                            SwapData(_probPlot.Legend.GroupOrder(Ctr), _probPlot.Legend.GroupOrder(Ctr - 1))
+                            SpecialFunctions.SwapValues(_probPlot.Legend.GroupOrder(Ctr), _probPlot.Legend.GroupOrder(Ctr - 1))
                             ' The item moves from one-based row Ctr to Ctr - 1, which is
                             ' zero-based position Ctr - 2. For example, selecting the third row
                             ' (SelectedIndex 2) swaps GroupOrder(3) and GroupOrder(2) and passes
                             ' 1.
-                            ShiftGroupOrder(Ctr - 2)
+                            PopulateGroupList(Ctr - 2)
                     End Select
                 Case BtnGroupDown.Name
                     ' NumSyms is taken as the number of rows in LstGroups. When the last row is
@@ -473,38 +473,38 @@ Partial Public NotInheritable Class ProbPlotFrm
                         Case NumItems
                             RedrawChart = False
                         Case Else
-                            SwapData(_probPlot.Legend.GroupOrder(Element), _probPlot.Legend.GroupOrder(Element + 1))
+                            SpecialFunctions.SwapValues(_probPlot.Legend.GroupOrder(Element), _probPlot.Legend.GroupOrder(Element + 1))
                             ' The item moves to one-based row Element + 1, which is zero-based
                             ' position Element. For example, SelectedIndex 1 swaps GroupOrder(2)
                             ' and GroupOrder(3) and passes 2.
-                            ShiftGroupOrder(Element)
+                            PopulateGroupList(Element)
                     End Select
                 Case BtnBorderHortUp.Name
                     ' The first argument is 0 for the up buttons, 1 for down, 2 for top and 3 for
                     ' bottom. The border order lists always have 3 entries. RedrawChart goes along
                     ' with the move.
-                    MoveListItem(0, 3, _probPlot.BorderOrderHort, LstBorderHort, RedrawChart)
+                    PlotRenderer3.ShiftSelectedItems(0, 3, _probPlot.BorderOrderHort, LstBorderHort, RedrawChart)
                 Case BtnBorderHortDown.Name
-                    MoveListItem(1, 3, _probPlot.BorderOrderHort, LstBorderHort, RedrawChart)
+                    PlotRenderer3.ShiftSelectedItems(1, 3, _probPlot.BorderOrderHort, LstBorderHort, RedrawChart)
                 Case BtnBorderVertUp.Name
-                    MoveListItem(0, 3, _probPlot.BorderOrderVert, LstBorderVert, RedrawChart)
+                    PlotRenderer3.ShiftSelectedItems(0, 3, _probPlot.BorderOrderVert, LstBorderVert, RedrawChart)
                 Case BtnBorderVertDown.Name
-                    MoveListItem(1, 3, _probPlot.BorderOrderVert, LstBorderVert, RedrawChart)
+                    PlotRenderer3.ShiftSelectedItems(1, 3, _probPlot.BorderOrderVert, LstBorderVert, RedrawChart)
                 Case BtnEntryUp.Name
-                    MoveListItem(0, _probPlot.Legend.NumEntryOrder, _probPlot.Legend.EntryOrder, LstEntryOrder, RedrawChart)
+                    PlotRenderer3.ShiftSelectedItems(0, _probPlot.Legend.NumEntryOrder, _probPlot.Legend.EntryOrder, LstEntryOrder, RedrawChart)
                 Case BtnEntryDown.Name
-                    MoveListItem(1, _probPlot.Legend.NumEntryOrder, _probPlot.Legend.EntryOrder, LstEntryOrder, RedrawChart)
+                    PlotRenderer3.ShiftSelectedItems(1, _probPlot.Legend.NumEntryOrder, _probPlot.Legend.EntryOrder, LstEntryOrder, RedrawChart)
                 Case BtnOrderUp.Name
-                    MoveListItem(0, _probPlot.NumOrder, _probPlot.Order, LstOrder, RedrawChart)
+                    PlotRenderer3.ShiftSelectedItems(0, _probPlot.NumOrder, _probPlot.Order, LstOrder, RedrawChart)
                 Case BtnOrderDown.Name
-                    MoveListItem(1, _probPlot.NumOrder, _probPlot.Order, LstOrder, RedrawChart)
+                    PlotRenderer3.ShiftSelectedItems(1, _probPlot.NumOrder, _probPlot.Order, LstOrder, RedrawChart)
                 Case BtnOrderTop.Name
-                    MoveListItem(2, _probPlot.NumOrder, _probPlot.Order, LstOrder, RedrawChart)
+                    PlotRenderer3.ShiftSelectedItems(2, _probPlot.NumOrder, _probPlot.Order, LstOrder, RedrawChart)
                 Case BtnOrderBottom.Name
-                    MoveListItem(3, _probPlot.NumOrder, _probPlot.Order, LstOrder, RedrawChart)
+                    PlotRenderer3.ShiftSelectedItems(3, _probPlot.NumOrder, _probPlot.Order, LstOrder, RedrawChart)
                 Case BtnOK.Name
                     ' The plot is still redrawn on OK, since RedrawChart stays True.
-                    ExitCode = 1
+                    _counter15 = 1
                 Case Else
                     ' An unlisted button clears the code. The plot is still redrawn.
                     _operationCode = 0

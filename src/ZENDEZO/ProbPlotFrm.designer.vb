@@ -57,11 +57,11 @@ Partial Class ProbPlotFrm
 #End Region
 
     Friend WithEvents ApplyButton As RenlevoControls.ButtonNC
-    Friend WithEvents AxesLine1Button As RenlevoControls.ButtonNC
-    Friend WithEvents AxesLine2Button As RenlevoControls.ButtonNC
-    Friend WithEvents AxesLine3Button As RenlevoControls.ButtonNC
-    Friend WithEvents AxesLine4Button As RenlevoControls.ButtonNC
-    Friend WithEvents AxesLine5Button As RenlevoControls.ButtonNC
+    Friend WithEvents AxesLine1Button As RenlevoControls.SplitButton
+    Friend WithEvents AxesLine2Button As RenlevoControls.SplitButton
+    Friend WithEvents AxesLine3Button As RenlevoControls.SplitButton
+    Friend WithEvents AxesLine4Button As RenlevoControls.SplitButton
+    Friend WithEvents AxesLine5Button As RenlevoControls.SplitButton
     Friend WithEvents BottomHeadingLine As RenlevoControls.HeadingLine
     Friend WithEvents BtnAnalysis1 As RenlevoControls.ButtonNC
     Friend WithEvents BtnAnalysis2 As RenlevoControls.ButtonNC
@@ -354,18 +354,18 @@ Partial Class ProbPlotFrm
     Friend WithEvents ContentPanel As RenlevoControls.PanelNC
     Friend WithEvents CurvedPanel As RenlevoControls.PanelNC
     Friend WithEvents DistributionComboBox As RenlevoControls.ComboBoxNC
-    Friend WithEvents DownCensorLineButton As RenlevoControls.ButtonNC
-    Friend WithEvents GridLine2Button As RenlevoControls.ButtonNC
-    Friend WithEvents GridLine3Button As RenlevoControls.ButtonNC
-    Friend WithEvents GridLine4Button As RenlevoControls.ButtonNC
-    Friend WithEvents GridLine5Button As RenlevoControls.ButtonNC
+    Friend WithEvents DownCensorLineButton As RenlevoControls.SplitButton
+    Friend WithEvents GridLine2Button As RenlevoControls.SplitButton
+    Friend WithEvents GridLine3Button As RenlevoControls.SplitButton
+    Friend WithEvents GridLine4Button As RenlevoControls.SplitButton
+    Friend WithEvents GridLine5Button As RenlevoControls.SplitButton
     Friend WithEvents HelpMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents HoverButton As RenlevoControls.ButtonNC
     Friend WithEvents InteriorBackSplitButton As RenlevoControls.SplitButton
     Friend WithEvents InteriorSplitButton As RenlevoControls.SplitButton
     Friend WithEvents LegendBackSplitButton As RenlevoControls.SplitButton
-    Friend WithEvents LegendLine1Button As RenlevoControls.ButtonNC
-    Friend WithEvents LineDropSelButton As RenlevoControls.ButtonNC
+    Friend WithEvents LegendLine1Button As RenlevoControls.SplitButton
+    Friend WithEvents LineDropSelButton As RenlevoControls.SplitButton
     Friend WithEvents ListBox39 As RenlevoControls.ListBoxNC
     Friend WithEvents ListBox44 As RenlevoControls.ListBoxNC
     Friend WithEvents ListBoxSlot41 As RenlevoControls.ListBoxNC
@@ -381,7 +381,7 @@ Partial Class ProbPlotFrm
     Friend WithEvents LstSymRefs As RenlevoControls.ListBoxNC
     Friend WithEvents LstTrends As RenlevoControls.ListBoxNC
     Friend WithEvents LstVars As RenlevoControls.ListBoxNC
-    Friend WithEvents MeanVarPctLineButton As RenlevoControls.ButtonNC
+    Friend WithEvents MeanVarPctLineButton As RenlevoControls.SplitButton
     Friend WithEvents MethodComboBox As RenlevoControls.ComboBoxNC
     Friend WithEvents NextButton As RenlevoControls.ButtonNC
     Friend WithEvents OrangeButton2 As RenlevoControls.ButtonOrange
@@ -539,7 +539,7 @@ Partial Class ProbPlotFrm
     Friend WithEvents RadioButton7 As RenlevoControls.RadioButtonNC
     Friend WithEvents RadioButton8 As RenlevoControls.RadioButtonNC
     Friend WithEvents RadioButton9 As RenlevoControls.RadioButtonNC
-    Friend WithEvents RegrPercentLineButton As RenlevoControls.ButtonNC
+    Friend WithEvents RegrPercentLineButton As RenlevoControls.SplitButton
     Friend WithEvents ResetButton As RenlevoControls.ButtonNC
     Friend WithEvents ScaleComboBox As RenlevoControls.ComboBoxNC
     Friend WithEvents ShowGridCheck As RenlevoControls.CheckBoxNC
@@ -639,7 +639,7 @@ Partial Class ProbPlotFrm
     Friend WithEvents TxtHistoFill As RenlevoControls.TextBoxNC
     Friend WithEvents TxtLWd1 As RenlevoControls.TextBoxNC
     Friend WithEvents TxtMarginal As RenlevoControls.TextBoxNC
-    Friend WithEvents UpCensorLineButton As RenlevoControls.ButtonNC
+    Friend WithEvents UpCensorLineButton As RenlevoControls.SplitButton
     Friend WithEvents PlotOrangeButton01 As RenlevoControls.ButtonOrange
 
     <System.Diagnostics.DebuggerStepThrough()> _
@@ -819,11 +819,11 @@ Partial Class ProbPlotFrm
         Me._textBoxRefSymbolLabel = New RenlevoControls.TextBoxNC()
         Me._toolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
         Me.ApplyButton = New RenlevoControls.ButtonNC()
-        Me.AxesLine1Button = New RenlevoControls.ButtonNC()
-        Me.AxesLine2Button = New RenlevoControls.ButtonNC()
-        Me.AxesLine3Button = New RenlevoControls.ButtonNC()
-        Me.AxesLine4Button = New RenlevoControls.ButtonNC()
-        Me.AxesLine5Button = New RenlevoControls.ButtonNC()
+        Me.AxesLine1Button = New RenlevoControls.SplitButton()
+        Me.AxesLine2Button = New RenlevoControls.SplitButton()
+        Me.AxesLine3Button = New RenlevoControls.SplitButton()
+        Me.AxesLine4Button = New RenlevoControls.SplitButton()
+        Me.AxesLine5Button = New RenlevoControls.SplitButton()
         Me.BlueBorderPanelOne = New RenlevoControls.PanelBlueBorder()
         Me.BlueBorderPanelTwo = New RenlevoControls.PanelBlueBorder()
         Me.BlueTopPanel = New RenlevoControls.PanelBlueTop()
@@ -1560,7 +1560,7 @@ Partial Class ProbPlotFrm
         Me.ContextMenuStrip2 = New System.Windows.Forms.ContextMenuStrip()
         Me.CurvedPanel = New RenlevoControls.PanelNC()
         Me.DistributionComboBox = New RenlevoControls.ComboBoxNC()
-        Me.DownCensorLineButton = New RenlevoControls.ButtonNC()
+        Me.DownCensorLineButton = New RenlevoControls.SplitButton()
         Me.DropDown_DataLabelPosition = New RenlevoControls.ComboBoxNC()
         Me.DropDown_Distribution = New RenlevoControls.ComboBoxNC()
         Me.DropDown_GLabelColorSource = New RenlevoControls.ComboBoxNC()
@@ -1596,10 +1596,10 @@ Partial Class ProbPlotFrm
         Me.FirstTabPage = New System.Windows.Forms.TabPage()
         Me.FormBackPanel = New RenlevoControls.PanelFormBack()
         Me.FourthTabPage = New System.Windows.Forms.TabPage()
-        Me.GridLine2Button = New RenlevoControls.ButtonNC()
-        Me.GridLine3Button = New RenlevoControls.ButtonNC()
-        Me.GridLine4Button = New RenlevoControls.ButtonNC()
-        Me.GridLine5Button = New RenlevoControls.ButtonNC()
+        Me.GridLine2Button = New RenlevoControls.SplitButton()
+        Me.GridLine3Button = New RenlevoControls.SplitButton()
+        Me.GridLine4Button = New RenlevoControls.SplitButton()
+        Me.GridLine5Button = New RenlevoControls.SplitButton()
         Me.HeadingLine10 = New RenlevoControls.HeadingLine()
         Me.HeadingLine2 = New RenlevoControls.HeadingLine()
         Me.HeadingLine3 = New RenlevoControls.HeadingLine()
@@ -1802,8 +1802,8 @@ Partial Class ProbPlotFrm
         Me.LabelNC8 = New RenlevoControls.LabelNC()
         Me.labelNc9 = New RenlevoControls.LabelNC()
         Me.LegendBackSplitButton = New RenlevoControls.SplitButton()
-        Me.LegendLine1Button = New RenlevoControls.ButtonNC()
-        Me.LineDropSelButton = New RenlevoControls.ButtonNC()
+        Me.LegendLine1Button = New RenlevoControls.SplitButton()
+        Me.LineDropSelButton = New RenlevoControls.SplitButton()
         Me.ListBox39 = New RenlevoControls.ListBoxNC()
         Me.ListBox44 = New RenlevoControls.ListBoxNC()
         Me.ListBox_BorderOrderHort = New RenlevoControls.ListBoxNC()
@@ -1834,7 +1834,7 @@ Partial Class ProbPlotFrm
         Me.LstVars = New RenlevoControls.ListBoxNC()
         Me.MainSplitter = New System.Windows.Forms.SplitContainer()
         Me.MainTabControl = New System.Windows.Forms.TabControl()
-        Me.MeanVarPctLineButton = New RenlevoControls.ButtonNC()
+        Me.MeanVarPctLineButton = New RenlevoControls.SplitButton()
         Me.Menu_File = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_File_Cancel = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_File_Load = New System.Windows.Forms.ToolStripMenuItem()
@@ -2249,7 +2249,7 @@ Partial Class ProbPlotFrm
         Me.RadioButton8 = New RenlevoControls.RadioButtonNC()
         Me.RadioButton9 = New RenlevoControls.RadioButtonNC()
         Me.RectangleShape1 = New Microsoft.VisualBasic.PowerPacks.RectangleShape()
-        Me.RegrPercentLineButton = New RenlevoControls.ButtonNC()
+        Me.RegrPercentLineButton = New RenlevoControls.SplitButton()
         Me.ResetButton = New RenlevoControls.ButtonNC()
         Me.RichTextBox_Notes = New System.Windows.Forms.RichTextBox()
         Me.ScaleComboBox = New RenlevoControls.ComboBoxNC()
@@ -2599,7 +2599,7 @@ Partial Class ProbPlotFrm
         Me.TxtHistoFill = New RenlevoControls.TextBoxNC()
         Me.TxtLWd1 = New RenlevoControls.TextBoxNC()
         Me.TxtMarginal = New RenlevoControls.TextBoxNC()
-        Me.UpCensorLineButton = New RenlevoControls.ButtonNC()
+        Me.UpCensorLineButton = New RenlevoControls.SplitButton()
         Me.SuspendLayout()
         Me._btnBackgroundFrame.Name = "_btnBackgroundFrame"
         Me._btnBottomRefLabFormat.Name = "_btnBottomRefLabFormat"
