@@ -88,8 +88,8 @@ Partial Class BAPlotFrm
         ' on. These overrides must stay after all the activity checks, or a later check would set
         ' a flag back to 1.
         Select Case _plot.Axis(1).Scale
-            Case Reporting.PlotPresets.AxisScale.Linear ' (Linear)
-            Case Reporting.PlotPresets.AxisScale.Log ' (Log)
+            Case Enums._AxisScale.Linear ' (Linear)
+            Case Enums._AxisScale.Log ' (Log)
                 _lowerMajorActive = 0
                 _lowerMinorActive = 0
         End Select
@@ -97,8 +97,8 @@ Partial Class BAPlotFrm
         ' Log scale on Axis(2) likewise clears both bottom/top flags. Any scale other than Linear
         ' or Log leaves the flags as computed above.
         Select Case _plot.Axis(2).Scale
-            Case Reporting.PlotPresets.AxisScale.Linear ' (Linear)
-            Case Reporting.PlotPresets.AxisScale.Log ' (Log)
+            Case Enums._AxisScale.Linear ' (Linear)
+            Case Enums._AxisScale.Log ' (Log)
                 _plotIndexA = 0
                 _plotIndexC = 0
         End Select

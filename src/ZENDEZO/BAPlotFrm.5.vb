@@ -87,8 +87,8 @@ Partial Public NotInheritable Class BAPlotFrm
 
             'If this is the first run of the form, then set the subtype = default subtype
             If _plotInType.InString = "" Then
-                _plot.SetDefaultOptions(_plotInType.SpInParms.PlotSubType, _plotInType.SpInParms.Agreement)
-                _plotInType.InString = _plot.SaveToString()
+                _plot.ApplyPlotType(_plotInType.SpInParms.PlotSubType, _plotInType.SpInParms.Agreement)
+                _plotInType.InString = _plot.Serialize()
             End If
 
             _plot.PlotSubType = _plotInType.SpInParms.PlotSubType
@@ -114,8 +114,8 @@ Partial Public NotInheritable Class BAPlotFrm
 
             'If this is the first run of the form, then set the subtype = default subtype
             If _plotInType.InString = "" Then
-                _plot.SetDefaultOptions(_plotInType.SpInParms.PlotSubType, _plotInType.SpInParms.Agreement)
-                _plotInType.InString = _plot.SaveToString()
+                _plot.ApplyPlotType(_plotInType.SpInParms.PlotSubType, _plotInType.SpInParms.Agreement)
+                _plotInType.InString = _plot.Serialize()
             End If
 
             SetDefaultSubtypeText()
@@ -127,7 +127,7 @@ Partial Public NotInheritable Class BAPlotFrm
         Else
             ' In this branch defaults are applied every time, and no stored string is loaded.
             _plot.PlotSubType = _plotInType.SpInParms.PlotSubType
-            _plot.SetDefaultOptions(_plotInType.SpInParms.PlotSubType, _plotInType.SpInParms.Agreement)
+            _plot.ApplyPlotType(_plotInType.SpInParms.PlotSubType, _plotInType.SpInParms.Agreement)
             SetDefaultSubtypeText()
             PlotPresets.BuildPlotInput(_plot.Ex, _plotInType)
 

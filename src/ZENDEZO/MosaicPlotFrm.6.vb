@@ -44,7 +44,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
         ' the shared steps below.
         Select Case InStructure.SPL.GraphicsInitType
         Case 0
-            MosaicPlot.StartInitialState(FormKind)
+            MosaicPlot.ApplyDefaults(FormKind)
             Reporting.MosaicPlotting.SetupMosaicLayout(MosaicPlot.Ex, InStructure, MosaicPlot.PlotType)
             GetFirstButton.Text = Reporting.StringTable.ReadString(44165)
         Case 1
@@ -56,13 +56,13 @@ Partial Public NotInheritable Class MosaicPlotFrm
             ' When the incoming string matches this table entry, the plot starts fresh and takes
             ' its settings from the popup instead.
             If InStructure.InString = Reporting.StringTable.ReadString(47331) Then
-                MosaicPlot.StartInitialState(FormKind)
-                InStructure.InString = MosaicPlot.Popup()
+                MosaicPlot.ApplyDefaults(FormKind)
+                InStructure.InString = MosaicPlot.Serialize()
             End If
 
             ' Both mode 1 and mode 2 pass the incoming string through version conversion, whether
             ' it was given or came from the popup.
-            MosaicPlot.CheckandConvertVersion(FormKind, InStructure.InString)
+            MosaicPlot.Deserialize(FormKind, InStructure.InString)
             Reporting.MosaicPlotting.SetupMosaicLayout(MosaicPlot.Ex, InStructure, MosaicPlot.PlotType)
             GetFirstButton.Text = Reporting.StringTable.ReadString(44165)
         ' Mode 2 never calls SetupMosaicLayout, and it hides the orange button and the left line.
@@ -72,10 +72,10 @@ Partial Public NotInheritable Class MosaicPlotFrm
             checkCancelInteractive.Text = Reporting.GlobalSettings.LocalizedTextOne
             InStructure.SPL.MetaFileName = Reporting.CurveFitting.GenerateUniqueName(Reporting.StringTable.ReadString(47352))
             If InStructure.InString = Reporting.StringTable.ReadString(47331) Then
-                MosaicPlot.StartInitialState(FormKind)
-                InStructure.InString = MosaicPlot.Popup()
+                MosaicPlot.ApplyDefaults(FormKind)
+                InStructure.InString = MosaicPlot.Serialize()
             End If
-            MosaicPlot.CheckandConvertVersion(FormKind, InStructure.InString)
+            MosaicPlot.Deserialize(FormKind, InStructure.InString)
             ButtonOrange2.Visible = False
             LeftLine.Visible = False
             GetFirstButton.Text = Reporting.StringTable.ReadString(47361)

@@ -28,7 +28,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                         GetCombo15().Visible = False
                         GetCombo06().Visible = True
                         Select Case _scatterPlot.YErrBar.ErrorBarType
-                            Case CIType.CLE
+                            Case Enums._ErrorBarType.CI
                                 GetLabel062().Enabled = True
                                 GetLabel062().Text = StringTable.ReadString(119956)
                                 GetCombo07().Visible = False
@@ -39,7 +39,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                                 GetLabel12().Visible = False
                             ' MtoR keeps Combo07 on screen but disabled and greys its label, so
                             ' the box is shown yet cannot be edited.
-                            Case CIType.MtoR
+                            Case Enums._ErrorBarType.Range
                                 GetLabel062().Enabled = False
                                 GetLabel062().Text = StringTable.ReadString(101364)
                                 GetCombo05().Visible = False
@@ -49,7 +49,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                                 GetCombo13().Visible = False
                                 GetLabel132().Visible = False
                                 GetLabel12().Visible = False
-                            Case CIType.PCT
+                            Case Enums._ErrorBarType.Percentiles
                                 GetLabel062().Enabled = True
                                 GetLabel062().Text = StringTable.ReadString(119981)
                                 GetCombo05().Visible = False
@@ -117,7 +117,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                         GetCombo16().Visible = False
                         GetCombo03().Visible = True
                         Select Case _scatterPlot.XErrBar.ErrorBarType
-                            Case CIType.CLE
+                            Case Enums._ErrorBarType.CI
                                 GetLabel022().Enabled = True
                                 GetLabel022().Text = StringTable.ReadString(119956)
                                 GetCombo04().Visible = False
@@ -126,7 +126,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                                 GetCombo02().Visible = True
                                 GetLabel114().Visible = True
                                 GetLabel10().Visible = False
-                            Case CIType.MtoR
+                            Case Enums._ErrorBarType.Range
                                 GetLabel022().Enabled = False
                                 GetLabel022().Text = StringTable.ReadString(101364)
                                 GetCombo02().Visible = False
@@ -136,7 +136,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                                 GetCombo04().Visible = True
                                 GetLabel114().Visible = False
                                 GetLabel10().Visible = False
-                            Case CIType.PCT
+                            Case Enums._ErrorBarType.Percentiles
                                 GetLabel022().Enabled = True
                                 GetLabel022().Text = StringTable.ReadString(119981)
                                 GetCombo02().Visible = False
@@ -253,17 +253,17 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
         _labelTexts(2) = StringTable.ReadString(40126)
         _labelTexts(3) = StringTable.ReadString(6839)
         ' For the FNL subtype, an extra string is appended to headers 4, 8, 9, 11 and 14.
-        _labelTexts(4) = StringTable.ReadString(64107) & If(ScatterPlotIn.ScatterParms.PlotSubType = PlotSubtype.FNL, StringTable.ReadString(356347), "")
+        _labelTexts(4) = StringTable.ReadString(64107) & If(ScatterPlotIn.ScatterParms.PlotSubType = Enums._PlotSubType.Funnel, StringTable.ReadString(356347), "")
         _labelTexts(5) = StringTable.ReadString(24508)
         _labelTexts(6) = StringTable.ReadString(356398)
         _labelTexts(7) = StringTable.ReadString(64310)
-        _labelTexts(8) = StringTable.ReadString(64373) & If(ScatterPlotIn.ScatterParms.PlotSubType = PlotSubtype.FNL, StringTable.ReadString(356347), "")
-        _labelTexts(9) = StringTable.ReadString(63376) & If(ScatterPlotIn.ScatterParms.PlotSubType = PlotSubtype.FNL, StringTable.ReadString(356347), "")
+        _labelTexts(8) = StringTable.ReadString(64373) & If(ScatterPlotIn.ScatterParms.PlotSubType = Enums._PlotSubType.Funnel, StringTable.ReadString(356347), "")
+        _labelTexts(9) = StringTable.ReadString(63376) & If(ScatterPlotIn.ScatterParms.PlotSubType = Enums._PlotSubType.Funnel, StringTable.ReadString(356347), "")
         _labelTexts(10) = StringTable.ReadString(64402)
-        _labelTexts(11) = StringTable.ReadString(64471) & If(ScatterPlotIn.ScatterParms.PlotSubType = PlotSubtype.FNL, StringTable.ReadString(356347), "")
+        _labelTexts(11) = StringTable.ReadString(64471) & If(ScatterPlotIn.ScatterParms.PlotSubType = Enums._PlotSubType.Funnel, StringTable.ReadString(356347), "")
         _labelTexts(12) = StringTable.ReadString(64516)
         _labelTexts(13) = StringTable.ReadString(39563)
-        _labelTexts(14) = StringTable.ReadString(52943) & If(ScatterPlotIn.ScatterParms.PlotSubType = PlotSubtype.FNL, StringTable.ReadString(356347), "")
+        _labelTexts(14) = StringTable.ReadString(52943) & If(ScatterPlotIn.ScatterParms.PlotSubType = Enums._PlotSubType.Funnel, StringTable.ReadString(356347), "")
         _labelTexts(15) = StringTable.ReadString(64581)
         _labelTexts(16) = StringTable.ReadString(64268)
 

@@ -70,12 +70,12 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
                 ' When InString matches this table entry, the subtype defaults are written back
                 ' into InString. LoadFromString then always receives serialized plot state.
                 If InputModel.InString = StringTable.ReadString(47331) Then
-                    SurfacePlot.ResetDefaults(InputModel.PlotParams.PlotSubType)
-                    InputModel.InString = SurfacePlot.Serialize()
+                    SurfacePlot.SetDefaults(InputModel.PlotParams.PlotSubType)
+                    InputModel.InString = SurfacePlot.SerializeToString()
                 End If
                 SurfacePlot.PlotSubType = InputModel.PlotParams.PlotSubType
                 ApplyPlotSubTypeSettings()
-                SurfacePlot.LoadFromString(InputModel.InString)
+                SurfacePlot.LoadFromText(InputModel.InString)
                 ' Init type 2 loads saved state only. Types 1 and others generate random data
                 ' after the plot settings are in place.
                 SurfacePlotBuilder.GenerateRandomData(SurfacePlot.ContourLimits, InputModel)
@@ -94,16 +94,16 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
                 ' This is the same default substitution as in case 1, so LoadFromString gets
                 ' serialized state here too.
                 If InputModel.InString = StringTable.ReadString(47331) Then
-                    SurfacePlot.ResetDefaults(InputModel.PlotParams.PlotSubType)
-                    InputModel.InString = SurfacePlot.Serialize()
+                    SurfacePlot.SetDefaults(InputModel.PlotParams.PlotSubType)
+                    InputModel.InString = SurfacePlot.SerializeToString()
                 End If
                 ApplyPlotSubTypeSettings()
-                SurfacePlot.LoadFromString(InputModel.InString)
+                SurfacePlot.LoadFromText(InputModel.InString)
                 OrangeButtonG.Visible = False
                 GetButton102.Text = StringTable.ReadString(76494)
             Case Else
                 SurfacePlot.PlotSubType = InputModel.PlotParams.PlotSubType
-                SurfacePlot.ResetDefaults(InputModel.PlotParams.PlotSubType)
+                SurfacePlot.SetDefaults(InputModel.PlotParams.PlotSubType)
                 ApplyPlotSubTypeSettings()
                 SurfacePlotBuilder.GenerateRandomData(SurfacePlot.ContourLimits, InputModel)
                 OrangeButtonG.Visible = True

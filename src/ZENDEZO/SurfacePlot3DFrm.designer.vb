@@ -376,7 +376,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
     Friend WithEvents txtLineValueX2 As RenlevoControls.TextBoxNC
     Friend WithEvents txtLineValueY1 As RenlevoControls.TextBoxNC
     Friend WithEvents txtLineValueY2 As RenlevoControls.TextBoxNC
-    Friend WithEvents btnLineValueEdge As RenlevoControls.ButtonNC
+    Friend WithEvents btnLineValueEdge As RenlevoControls.SplitButton
     Friend WithEvents cmbExtraSymbolIndex As RenlevoControls.ComboBoxNC
     Friend WithEvents ZMinControl As RenlevoControls.ComboBoxNC
     Friend WithEvents ZMinFormatControl As RenlevoControls.ComboBoxNC
@@ -389,7 +389,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         Me.ZMinControl.Name = "ZMinControl"
         Me.ZMinFormatControl = New RenlevoControls.ComboBoxNC()
         Me.ZMinFormatControl.Name = "ZMinFormatControl"
-        Me.btnLineValueEdge = New RenlevoControls.ButtonNC()
+        Me.btnLineValueEdge = New RenlevoControls.SplitButton()
         Me.btnLineValueEdge.Name = "btnLineValueEdge"
         Me.btnGradientStyle = New RenlevoControls.SplitButton()
         Me.btnGradientStyle.Name = "btnGradientStyle"

@@ -407,7 +407,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
         WireButtonClick(Button80)
         WireButtonClick(Button20)
 
-        FillCommentList(0)
+        BuildCommentCombo(0)
 
         ' Location, rotation and shifts are stored per layout type. Only the entries for the
         ' comment's current LayType are shown.
@@ -521,7 +521,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
 
         SetSplitButtonSymbol(SplitButton58, _violinPlot.ExtraSymbols.Group(1))
 
-        FillExtraSymbolList(0)
+        BuildSymbolGroupCombo(0)
 
         WireButtonClick(Button142)
         WireButtonClick(Button13)
@@ -716,9 +716,9 @@ Partial Public NotInheritable Class ViolinPlotFrm
         PanelSlot15.Enabled = False
         Panel022.Enabled = False
 
-        FillLineList(0)
-        FillVertLabelList(0)
-        FillBoxPlotLabelList(0)
+        BuildGroupLabCombo(0)
+        BuildSymbolLabCombo(0)
+        BuildRefVLabCombo(0)
 
         ' SelectedIndex is set only when the list has items, because index 0 on an empty list is
         ' out of range. On every load the SelectedIndexChanged handlers are attached by this
@@ -1168,7 +1168,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
         SetTextBoxText(0, ValueTextBox, "")
         SetTextBoxText(0, TitleTextBox2, "")
 
-        FillExtraLineList(0)
+        BuildLineVLabCombo(0)
 
         SetSplitButtonLines(LineButton, _violinPlot.Line(1).Line)
 

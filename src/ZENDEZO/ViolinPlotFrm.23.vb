@@ -395,7 +395,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
         ' labels and gives SLab indices 0 to NumRefs.
         _violinPlot.Legend.NumSLab = _violinPlot.ExtraSymbols.NumRefs
         ReDim Preserve _violinPlot.Legend.SymbolLabels(_violinPlot.ExtraSymbols.NumRefs)
-        FillOtherSymbExtraSymbol(ct)
+        BuildSymbolLabCombo(ct)
 
     End Sub
 

@@ -68,7 +68,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End With
             End If
         Next K
-        ChangedFontLabels(_violinPlot.Legend.NumVLab - 1)
+        BuildRefVLabCombo(_violinPlot.Legend.NumVLab - 1)
 
     End Sub
 

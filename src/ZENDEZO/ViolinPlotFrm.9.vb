@@ -224,7 +224,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                     End If
                     ' The line lists are refilled after toggling, so the other boxes match the new
                     ' Active state.
-                    Call FillLineListBoxes(_violinPlot.NumLines - 1)
+                    Call BuildRefVLabCombo(_violinPlot.NumLines - 1)
                 End With
                 Call RunPlotWorker()
             Case CType(GetCheckedList03, Control).Name

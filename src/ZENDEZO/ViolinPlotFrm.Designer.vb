@@ -58,8 +58,8 @@ Partial Class ViolinPlotFrm
     Friend WithEvents btnBottomAxisLine As RenlevoControls.SplitButton
 
     Friend WithEvents BackgroundFillSplitBut As RenlevoControls.SplitButton
-    Friend WithEvents BoxConnectBetween50Button As RenlevoControls.ButtonNC
-    Friend WithEvents BoxConnectBetweenMeansButton As RenlevoControls.ButtonNC
+    Friend WithEvents BoxConnectBetween50Button As RenlevoControls.SplitButton
+    Friend WithEvents BoxConnectBetweenMeansButton As RenlevoControls.SplitButton
     Friend WithEvents Button01 As RenlevoControls.ButtonNC
     Friend WithEvents Button012 As RenlevoControls.ButtonNC
     Friend WithEvents Button02 As RenlevoControls.ButtonNC
@@ -408,7 +408,7 @@ Partial Class ViolinPlotFrm
     Friend WithEvents FirstAxisGridMajorButton As RenlevoControls.SplitButton
     Friend WithEvents FirstAxisGridMinorButton As RenlevoControls.SplitButton
     Friend WithEvents FirstAxisLineButton As RenlevoControls.SplitButton
-    Friend WithEvents FirstBoxSideConnectButton As RenlevoControls.ButtonNC
+    Friend WithEvents FirstBoxSideConnectButton As RenlevoControls.SplitButton
     Friend WithEvents FirstGridLine1Button As RenlevoControls.SplitButton
     Friend WithEvents FirstGridLine2Button As RenlevoControls.SplitButton
     Friend WithEvents FirstRadioButton As RenlevoControls.RadioButtonNC
@@ -558,7 +558,7 @@ Partial Class ViolinPlotFrm
     Friend WithEvents RunButton2 As RenlevoControls.ButtonNC
     Friend WithEvents SecondAxisLineButton As RenlevoControls.SplitButton
     Friend WithEvents SecondBlueBorderPanel As RenlevoControls.PanelNC
-    Friend WithEvents SecondBoxSideConnectButton As RenlevoControls.ButtonNC
+    Friend WithEvents SecondBoxSideConnectButton As RenlevoControls.SplitButton
     Friend WithEvents SecondGridLine1Button As RenlevoControls.SplitButton
     Friend WithEvents SecondGridLine2Button As RenlevoControls.SplitButton
     Friend WithEvents SecondNcButton As RenlevoControls.ButtonNC
@@ -1013,8 +1013,8 @@ Partial Class ViolinPlotFrm
         Me.BinCountSpinBox2 = New RenlevoControls.SpinBoxNC()
         Me.BottomAxisLabel = New RenlevoControls.LabelNC()
         Me.BottomPanel = New RenlevoControls.PanelNC()
-        Me.BoxConnectBetween50Button = New RenlevoControls.ButtonNC()
-        Me.BoxConnectBetweenMeansButton = New RenlevoControls.ButtonNC()
+        Me.BoxConnectBetween50Button = New RenlevoControls.SplitButton()
+        Me.BoxConnectBetweenMeansButton = New RenlevoControls.SplitButton()
         Me.BrowseButton = New RenlevoControls.ButtonNC()
         Me.Btn_AddComment = New RenlevoControls.ButtonNC()
         Me.Btn_AddLine = New RenlevoControls.ButtonNC()
@@ -2079,7 +2079,7 @@ Partial Class ViolinPlotFrm
         Me.FirstAxisGridMajorButton = New RenlevoControls.SplitButton()
         Me.FirstAxisGridMinorButton = New RenlevoControls.SplitButton()
         Me.FirstAxisLineButton = New RenlevoControls.SplitButton()
-        Me.FirstBoxSideConnectButton = New RenlevoControls.ButtonNC()
+        Me.FirstBoxSideConnectButton = New RenlevoControls.SplitButton()
         Me.FirstGridLine1Button = New RenlevoControls.SplitButton()
         Me.FirstGridLine2Button = New RenlevoControls.SplitButton()
         Me.FirstRadioButton = New RenlevoControls.RadioButtonNC()
@@ -2918,7 +2918,7 @@ Partial Class ViolinPlotFrm
         Me.SearchTextBox = New RenlevoControls.TextBoxNC()
         Me.SecondAxisLineButton = New RenlevoControls.SplitButton()
         Me.SecondBlueBorderPanel = New RenlevoControls.PanelNC()
-        Me.SecondBoxSideConnectButton = New RenlevoControls.ButtonNC()
+        Me.SecondBoxSideConnectButton = New RenlevoControls.SplitButton()
         Me.SecondGridLine1Button = New RenlevoControls.SplitButton()
         Me.SecondGridLine2Button = New RenlevoControls.SplitButton()
         Me.SecondNcButton = New RenlevoControls.ButtonNC()
