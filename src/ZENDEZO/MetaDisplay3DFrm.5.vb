@@ -80,7 +80,7 @@ Partial Public NotInheritable Class MetaDisplay3DFrm
                 UpdateControlStates()
                 RefreshChart(False)
                 If _isAutoSpinning Then
-                    Reporting.AppHost.ActiveDataFactory.Surface3D.RefreshChart(False)
+                    Reporting.AppHost.ActiveDataFactory.Surface3D.RefreshPlot(False)
                 End If
                 UpdateTimer()
             End If
@@ -236,22 +236,22 @@ Partial Public NotInheritable Class MetaDisplay3DFrm
                 Case Enums._FormType.ScatterPlot3DFrm
                     Select Case CType(sender, Button).Name
                         Case ButtonExport.Name
-                            Reporting.AppHost.ActiveDataFactory.Scat3D.ExportChart(True)
+                            Reporting.AppHost.ActiveDataFactory.Scat3D.SetDefaultControls(True)
                         Case ButtonClose.Name
-                            Reporting.AppHost.ActiveDataFactory.Scat3D.CloseChart(True)
+                            Reporting.AppHost.ActiveDataFactory.Scat3D.SetAlternateControls(True)
                         Case ButtonReset.Name
-                            Reporting.AppHost.ActiveDataFactory.Scat3D.ResetChart(True)
+                            Reporting.AppHost.ActiveDataFactory.Scat3D.LoadLayoutValues(True)
 
                     End Select
 
                 Case Enums._FormType.SurfacePlot3DFrm
                     Select Case CType(sender, Button).Name
                         Case ButtonExport.Name
-                            Reporting.AppHost.ActiveDataFactory.Surface3D.ExportChart(True)
+                            Reporting.AppHost.ActiveDataFactory.Surface3D.ResetControls(True)
                         Case ButtonClose.Name
-                            Reporting.AppHost.ActiveDataFactory.Surface3D.CloseChart(True)
+                            Reporting.AppHost.ActiveDataFactory.Surface3D.ApplyDefaultControls(True)
                         Case ButtonReset.Name
-                            Reporting.AppHost.ActiveDataFactory.Surface3D.ResetChart(True)
+                            Reporting.AppHost.ActiveDataFactory.Surface3D.LoadLayoutIntoControls(True)
 
                     End Select
 

@@ -103,7 +103,7 @@ Partial Public NotInheritable Class ValueLabelFrm
     If _listMode = 0 Then
       Select Case _labelSource
         Case AppEnums.ValueLabelSource.Ascending
-          PutSSCellValueLabelList(_namedList)
+          GetValueLabelTable(_namedList)
           InfoString = LabelFormatter.BuildLabelText(_namedList)
         Case AppEnums.ValueLabelSource.Descending
           ' The list box index is used directly as the index into cValueLabelLists. With no lists,
@@ -135,7 +135,7 @@ Partial Public NotInheritable Class ValueLabelFrm
         Dim b As Boolean = AppHost.Forms.GetActiveForm().PreviewSpread.UndoManager.PerformUndoAction(AUV)
       End If
     ElseIf _listMode = 1 Then
-      PutSSCellValueLabelList(_namedList)
+      GetValueLabelTable(_namedList)
     End If
     Close()
   End Sub
@@ -153,12 +153,12 @@ Partial Public NotInheritable Class ValueLabelFrm
         Case SecondRadioButton.Name
           SetScreenInputState(0)
           _labelSource = AppEnums.ValueLabelSource.Ascending
-          SetUpValueListBox(_namedList)
+          SetValueLabelTable(_namedList)
         Case FirstRadioButton.Name
           SetScreenInputState(1)
           _labelSource = AppEnums.ValueLabelSource.Descending
           If AppHost.Forms.GetActiveForm()._exportOptions.cNumberValueLabels >= 1 And ItemList.SelectedIndex >= 1 Then
-            SetUpValueListBox(AppHost.Forms.GetActiveForm()._exportOptions.cValueLabelLists(ItemList.SelectedIndex))
+            SetValueLabelTable(AppHost.Forms.GetActiveForm()._exportOptions.cValueLabelLists(ItemList.SelectedIndex))
             TitleLabel.Text = StringTable.ReadString(434299) & ListSamples.Quote(CStr(ItemList.SelectedItem), False) & StringTable.ReadString(244243)
           Else
             TitleLabel.Text = StringTable.ReadString(483266)
@@ -175,7 +175,7 @@ Partial Public NotInheritable Class ValueLabelFrm
       End Select
     Else
       If CType(d, RadioButton).Name = SecondRadioButton.Name Then
-        PutSSCellValueLabelList(_namedList)
+        GetValueLabelTable(_namedList)
       End If
     End If
   End Sub
@@ -261,7 +261,7 @@ Partial Public NotInheritable Class ValueLabelFrm
         ' Stored so the next pick starts from it and OK records the undo against it.
         _valueLabelCount = VV
       End If
-      GetFGListLabels(VV)
+      DisplayColumnValues(VV)
     End If
   End Sub
 
@@ -318,7 +318,7 @@ Partial Public NotInheritable Class ValueLabelFrm
         LabelFormatter.SetLastLabelName(LabelName)
         ' The new list sits at index cNumberValueLabels, so the grid goes into that list and its
         ' name is appended to the list box.
-        PutSSCellValueLabelList(ActiveGrid._exportOptions.cValueLabelLists(ActiveGrid._exportOptions.cNumberValueLabels))
+        GetValueLabelTable(ActiveGrid._exportOptions.cValueLabelLists(ActiveGrid._exportOptions.cNumberValueLabels))
         Dim b As Integer = ItemList.Items.Add(ActiveGrid._exportOptions.cValueLabelLists(ActiveGrid._exportOptions.cNumberValueLabels).Name)
       Else
         Dim Msg As DialogResult = MessageBox.Show(StringTable.ReadString(484586), StringTable.ReadString(484744), MessageBoxButtons.OK, MessageBoxIcon.Error)

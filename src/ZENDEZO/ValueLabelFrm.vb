@@ -147,7 +147,7 @@ Partial Public NotInheritable Class ValueLabelFrm
                 ' The count returned by ParseLabelPairs becomes NumValueLabels, matching the pairs
                 ' written into Values and Labels.
                 _namedList.NumValueLabels = LabelFormatter.ParseLabelPairs(labelText, _namedList.Values, _namedList.Labels, True)
-                DisplayValueLabels(_namedList)
+                SetValueLabelTable(_namedList)
                 SecondRadioButton().Checked = True
 
             Case AppEnums.ValueLabelSource.Descending
@@ -157,11 +157,11 @@ Partial Public NotInheritable Class ValueLabelFrm
                     ' nothing matches, the selection stays on index 0 and no labels are shown.
                     If UCase(labelText) = UCase(activeGrid._exportOptions.Lists(matchIndex).Name) Then
                         ItemList.SelectedIndex = matchIndex - _indexOffset
-                        DisplayValueLabels(activeGrid._exportOptions.Lists(matchIndex))
+                        SetValueLabelTable(activeGrid._exportOptions.Lists(matchIndex))
                         Exit For
                     End If
                 Next
-                RefreshControls()
+                RefreshControls(Me)
                 FirstRadioButton().Checked = True
 
             Case AppEnums.ValueLabelSource.Unsorted
@@ -205,7 +205,7 @@ Partial Public NotInheritable Class ValueLabelFrm
         MoveTabControlsToPanel()
         SetScreenInputState(3)
         _namedList = valueLabelList
-        DisplayValueLabels(_namedList)
+        SetValueLabelTable(_namedList)
     End Sub
 
     Friend Sub New(ByVal owner As Form)
@@ -227,9 +227,9 @@ Partial Public NotInheritable Class ValueLabelFrm
         Next
         If grid._exportOptions.NumLists > 0 Then
             ItemList.SelectedIndex = 0
-            DisplayValueLabels(grid._exportOptions.Lists(1))
+            SetValueLabelTable(grid._exportOptions.Lists(1))
         End If
-        RefreshControls()
+        RefreshControls(Me)
     End Sub
 
 End Class
