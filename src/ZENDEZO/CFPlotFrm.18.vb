@@ -56,9 +56,9 @@ Partial Public NotInheritable Class CFPlotFrm
             Else
                 'initialize the new legend group
                 With _scatterPlot.Legend.ValueLabels2(OnAt)
-                    .TxT.Text(1) = Lab
+                    .TxT.SetText(1, Lab)
                     .TxT.ApplyLayoutPreset(1)
-                    .Title.Text(1) = StringTable.ReadString(50523)
+                    .Title.SetText(1, StringTable.ReadString(50523))
                     .Title.ApplyLayoutPreset(1)
                     .CustomFont = 0
                     .CustomLabel = 0

@@ -240,9 +240,9 @@ Partial Public NotInheritable Class ContourPlotFrm
         ' The checkbox is written to IsPrinting or IsSaved depending on the init type. Any other
         ' GraphicsInitType stores nothing.
         Select Case PlotInput.SPL.GraphicsInitType
-            Case enuOnTab.ON_TAB_INDEX, enuOnTab.ON_SPLIT
+            Case Enums._GraphicsInitType.None, Enums._GraphicsInitType.PanelFrmNoData
                 Reporting.GlobalSettings.IsPrinting = CType(Me.CheckCancelInteractive, CheckBox).Checked
-            Case enuOnTab.ON_BUTTON
+            Case Enums._GraphicsInitType.PanelFrmData
                 Reporting.GlobalSettings.IsSaved = CType(Me.CheckCancelInteractive, CheckBox).Checked
         End Select
     End Sub

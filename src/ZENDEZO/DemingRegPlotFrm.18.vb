@@ -530,13 +530,13 @@ Partial Public NotInheritable Class DemingRegPlotFrm
             Case CheckBox023.Name
                 PlotRenderer3.ToggleControlAndFlag(CheckBox023, Panel144, Plot.BorderHistoHort.Active)
             Case CheckBox5A.Name
-                PlotRenderer3.ToggleControlAndFlag(CheckBox5A, Panel5, Plot.PD.ShowBackgroundFrame)
+                PlotRenderer3.ToggleControlAndFlag(CheckBox5A, Panel5, Plot.PlotData.ShowBackgroundFrame)
             Case CheckBox7A.Name
-                PlotRenderer3.ToggleControlAndFlag(CheckBox7A, Panel114, Plot.PD.ShowBackgroundFill)
+                PlotRenderer3.ToggleControlAndFlag(CheckBox7A, Panel114, Plot.PlotData.ShowBackgroundFill)
             Case CheckBox9A.Name
-                PlotRenderer3.ToggleControlAndFlag(CheckBox9A, Panel92, Plot.PD.ShowInteriorFill)
+                PlotRenderer3.ToggleControlAndFlag(CheckBox9A, Panel92, Plot.PlotData.ShowInteriorFill)
             Case ShowPointsCheckBox.Name
-                PlotRenderer3.ToggleControlAndFlag(ShowPointsCheckBox, FooterNcPanel, Plot.Sun.Active)
+                PlotRenderer3.ToggleControlAndFlag(ShowPointsCheckBox, FooterNcPanel, Plot.SunFlower.Active)
             Case CheckBox02.Name
                 PlotRenderer3.ToggleControlAndFlag(CheckBox02, PanelNc7, Plot.Legend.Label.Active)
             Case CheckBox013.Name
@@ -576,9 +576,9 @@ Partial Public NotInheritable Class DemingRegPlotFrm
             Case CheckBox11A.Name
                 PlotRenderer3.ToggleControlAndFlag(CheckBox11A, Panel123, Plot.Legend.SLab(_indexArrayB(GetCheckedListBox02().SelectedIndex + 1)).CustomTitle)
             Case CheckBox110.Name
-                Plot.Ex.XIntsOnly = If(CheckBox110.Checked, 1, 0)
+                Plot.DataLimits.XIntsOnly = If(CheckBox110.Checked, 1, 0)
             Case CheckBox33.Name
-                Plot.Ex.YIntsOnly = If(CheckBox33.Checked, 1, 0)
+                Plot.DataLimits.YIntsOnly = If(CheckBox33.Checked, 1, 0)
             Case CheckBox22.Name
                 PlotRenderer3.ToggleControlAndFlag(CheckBox22, Panel9, Plot.Legend.GLab(Plot.Legend.GroupOrder(GetCheckedListBox04().SelectedIndex + 1)).CustomFont)
             Case CheckBox14A.Name

@@ -298,10 +298,10 @@ Partial Public NotInheritable Class DemingRegPlotFrm
             Else
                 'This is a new series 
                 With Plot.Legend.ValueLabels2(SeriesCount)
-                    .TxT.Text(1, ItemLabel)
-                    .TxT.Font(1)
-                    .Title.Text(1, StringTable.ReadString(50523))
-                    .Title.Font(1)
+                    .TxT.SetText(1, ItemLabel)
+                    .TxT.ApplyLayoutPreset(1)
+                    .Title.SetText(1, StringTable.ReadString(50523))
+                    .Title.ApplyLayoutPreset(1)
                     .CustomFont = 0
                     .CustomLabel = 0
                     .CustomLayout = 0

@@ -456,9 +456,9 @@ Partial Public NotInheritable Class ForestPlotFrm
             If TempInteger > 0 Then
                 PlotStructure.Legend.ValueLabels2(LimitCounter) = templabel(TempInteger).Clone
             Else
-                PlotStructure.Legend.ValueLabels2(LimitCounter).TxT.Text(1) = AddonLineLabel
+                PlotStructure.Legend.ValueLabels2(LimitCounter).TxT.SetText(1, AddonLineLabel)
                 PlotStructure.Legend.ValueLabels2(LimitCounter).TxT.ApplyLayoutPreset(1)
-                PlotStructure.Legend.ValueLabels2(LimitCounter).Title.Text(1) = StringTable.ReadString(50523)
+                PlotStructure.Legend.ValueLabels2(LimitCounter).Title.SetText(1, StringTable.ReadString(50523))
                 PlotStructure.Legend.ValueLabels2(LimitCounter).Title.ApplyLayoutPreset(1)
 
                 PlotStructure.Legend.ValueLabels2(LimitCounter).CustomFont = 0

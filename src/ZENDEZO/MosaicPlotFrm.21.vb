@@ -285,9 +285,9 @@ Partial Public NotInheritable Class MosaicPlotFrm
         ' CRT and TXT map the box to IsPrinting, and SPR maps it to IsSaved. Any other type leaves
         ' both unchanged.
         Select Case InStructure.SPL.GraphicsInitType
-            Case Utilities.GraphicInitType.CRT, Utilities.GraphicInitType.TXT
+            Case Enums._GraphicsInitType.None, Enums._GraphicsInitType.PanelFrmNoData
                 GlobalSettings.IsPrinting = SelectCheckBox.Checked
-            Case Utilities.GraphicInitType.SPR
+            Case Enums._GraphicsInitType.PanelFrmData
                 GlobalSettings.IsSaved = SelectCheckBox.Checked
         End Select
     End Sub

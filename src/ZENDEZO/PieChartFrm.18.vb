@@ -134,9 +134,9 @@ Partial Public NotInheritable Class PieChartFrm
         ' The checkbox drives IsPrinting for pie and disk charts and IsSaved for donut charts.
         ' Other chart types change nothing.
         Select Case ChartInput.SpInParms.GraphicsInitType
-            Case ChartTypeNumbers.PieChart, ChartTypeNumbers.DiskChart
+            Case Enums._GraphicsInitType.None, Enums._GraphicsInitType.PanelFrmNoData
                 GlobalSettings.IsPrinting = GetCheckCancelInteractive().Checked
-            Case ChartTypeNumbers.DonutChart
+            Case Enums._GraphicsInitType.PanelFrmData
                 GlobalSettings.IsSaved = GetCheckCancelInteractive().Checked
         End Select
     End Sub

@@ -20,12 +20,12 @@ Partial Public NotInheritable Class PieChartFrm
         ChartHelpers.ApplyPictureDisplayMode(GlobalSettings.ShowLegend, PictureBoxFirst, 0)
         CurveFitting.AddVideoMenuItems(ToolbarPanel, ExportButton, HelpAboutItem)
         Select Case ChartInput.SpInParms.GraphicsInitType
-            Case GraphicsIniType.Scatter
+            Case Enums._GraphicsInitType.None
                 _pieChart.SetDefaults()
                 PieChartDrawing.BuildPieData(_pieChart.DataLimits, ChartInput)
                 GetButtonOrange01.Visible = True
                 ButtonSecond.Text = StringTable.ReadString(44165)
-            Case GraphicsIniType.FromFile
+            Case Enums._GraphicsInitType.PanelFrmNoData
                 CurveFitting.UniqueNameCounter += 1
                 With GetCheckCancelInteractive
                     .Visible = True
@@ -48,7 +48,7 @@ Partial Public NotInheritable Class PieChartFrm
 
             ' Unlike the other cases, this one parses the definition without calling BuildPieData
             ' and hides the orange button.
-            Case GraphicsIniType.DelayLoad
+            Case Enums._GraphicsInitType.PanelFrmData
                 With GetCheckCancelInteractive
                     .Visible = True
                     .Checked = False

@@ -744,11 +744,11 @@ Partial Public NotInheritable Class RosePlotFrm
         If Not _handlersActive Then
             Select Case _rosePlot.Extents.Custom
                 Case 0
-                    Me.GetLogRadio().Checked = True
-                    Me.GetToolPanel().Enabled = False
+                    Me.LogRadio.Checked = True
+                    Me.ToolPanel.Enabled = False
                 Case 1
-                    Me.GetLinearRadio().Checked = True
-                    Me.GetToolPanel().Enabled = True
+                    Me.LinearRadio.Checked = True
+                    Me.ToolPanel.Enabled = True
             End Select
             ' The CheckedChanged handler is attached only after Checked has been set from
             ' Ex.Custom. That way, loading the stored value does not run HandleExCustomChecked. If

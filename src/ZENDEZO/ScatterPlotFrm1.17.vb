@@ -342,10 +342,10 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 			Else
 				' A line with no earlier entry gets default settings and starts hidden (Show = 0).
 				With _scatterPlot.Legend.ValueLabels2(LabNum)
-					.TxT.Text(1) = RLab
-					.TxT.Font = 1
-					.Title.Text(1) = StringTable.ReadString(50523)
-					.Title.Font = 1
+					.TxT.SetText(1, RLab)
+					.TxT.ApplyLayoutPreset(1)
+					.Title.SetText(1, StringTable.ReadString(50523))
+					.Title.ApplyLayoutPreset(1)
 					.CustomFont = 0
 					.CustomLabel = 0
 					.CustomLayout = 0

@@ -9,7 +9,7 @@ Public Class SpreadSortFrm
 
     Private Sub SpreadSortFrm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Call SetWinFormGrid(Me, False)
+        Call ImageFactory.ApplyFormStyle(Me, False)
 
         Const nVars As Integer = 3
         Call AlignFormTo(ChartHelpers.WindowTarget.Center, My.Forms.GrdFrm, Me)
