@@ -259,7 +259,7 @@ Partial Public NotInheritable Class BAPlotFrm
         ' min/max, then controls refreshed from _plot.
         _plot.ApplyPlotType(_plotInType.SpInParms.PlotSubType, _plotInType.SpInParms.Agreement)
         AxisHelper.SetVariableInfo(_plot.Axis, _plotInType.SpInParms.Labels)
-        DefaultMinMax()
+        SetDefaultSubtypeText()
         ' _loadingFlag is 1 only while InitializeControls runs.
         _loadingFlag = 1
         InitializeControls()

@@ -100,7 +100,7 @@ Partial Public NotInheritable Class BarChart3DFrm
 	Friend WithEvents SplitButton1 As SplitButton
 
 	Friend WithEvents TextBoxGLabelText As TextBoxNC
-	Friend WithEvents ListBoxGroupLegend As ListBox
+	Friend WithEvents ListBoxGroupLegend As CheckedListBox
 
 
 #Region " Option Events Methods "

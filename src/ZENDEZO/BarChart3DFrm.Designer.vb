@@ -241,7 +241,7 @@ Partial Class BarChart3DFrm
     Friend Sub SetSplitButton12(value As RenlevoControls.SplitButton)
         SplitButton12 = value
     End Sub
-    Friend Function GetListBoxGroupLegend() As System.Windows.Forms.ListBox
+    Friend Function GetListBoxGroupLegend() As System.Windows.Forms.CheckedListBox
         Return ListBoxGroupLegend
     End Function
     Friend Function GetPanelNC92() As RenlevoControls.PanelNC
@@ -920,7 +920,7 @@ Partial Class BarChart3DFrm
         Me.SplitButton22 = New RenlevoControls.SplitButton()
         Me.SplitButton1 = New RenlevoControls.SplitButton()
         Me.TextBoxGLabelText = New RenlevoControls.TextBoxNC()
-        Me.ListBoxGroupLegend = New System.Windows.Forms.ListBox()
+        Me.ListBoxGroupLegend = New System.Windows.Forms.CheckedListBox()
         Me.ClickableOrangeButton = New RenlevoControls.ButtonOrange()
         Me.SpinBoxFirst = New RenlevoControls.SpinBoxNC()
         Me.SpinBoxSecond = New RenlevoControls.SpinBoxNC()

@@ -281,9 +281,9 @@ Namespace ZENDEZO
                         CheckBoxNC82.Checked = True
                     End If
                     If .CustomTitle = 0 Then
-                        Me.HLabCustomTitle.Checked = False
+                        Me.CheckBoxNC63.Checked = False
                     Else
-                        Me.HLabCustomTitle.Checked = True
+                        Me.CheckBoxNC63.Checked = True
                     End If
                     ' ShowSymbols and LabelOrder are used directly as list positions. They must
                     ' lie within the combo's item count.

@@ -203,11 +203,11 @@ Partial Public Class BoxPlotFrm
             ' Box2D and Bar store to IsPrinting, and Bar3D stores to IsSaved. Other shapes store
             ' nothing.
             Select Case .GraphicsInitType
-                Case StoragePanelLibrary.efplattGraphicsShape.Box2D, StoragePanelLibrary.efplattGraphicsShape.Bar
+                Case Enums._GraphicsInitType.None, Enums._GraphicsInitType.PanelFrmNoData
 
                     Reporting.GlobalSettings.IsPrinting = CheckBoxControl2.Checked
 
-                Case StoragePanelLibrary.efplattGraphicsShape.Bar3D
+                Case Enums._GraphicsInitType.PanelFrmData
                     Reporting.GlobalSettings.IsSaved = CheckBoxControl2.Checked
 
             End Select

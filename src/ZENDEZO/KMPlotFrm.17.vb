@@ -908,7 +908,7 @@ Partial Public NotInheritable Class KMPlotFrm
          BindButton(Button73)
          BindSymbolButton(SplitButton13, Plot.ExtraSymbols.Group(1))
          SetTextBoxValue(0, TextBox2, .LocationX)
-         SetTextBoxValue(0, ExtraSymbolYText, .LocationY)
+         SetTextBoxValue(0, TextBox1, .LocationY)
       End With
       PopulateExtraGroupList(0)
 
@@ -936,7 +936,7 @@ Partial Public NotInheritable Class KMPlotFrm
       ' RadioButtonSlot202 therefore raises CheckedChanged, and OnFormatSourceChanged runs
       ' whenever its state actually changes.
       If Not _isLoaded Then
-         AddHandler RadioButtonSlot202.CheckedChanged, AddressOf OnFormatSourceChanged
+         AddHandler RadioButtonSlot202.CheckedChanged, AddressOf CustomSurvivalProbRepositionEvent
       End If
       ' Only 0 and 1 are handled. Any other value leaves both radio buttons and PanelSlot10 in
       ' their current state.

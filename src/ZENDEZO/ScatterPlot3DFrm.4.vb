@@ -46,7 +46,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
                     _plotSettings.InString = Plot.SaveSettings()
                 End If
                 Plot.PlotSubType = _plotSettings.Params.PlotSubType
-                DoubleScreenSet()
+                SetupMessageTitles()
                 Plot.LoadSettings(_plotSettings.InString)
                 ScatterPlot3DModule.GenerateGridData(Plot.Limits, _plotSettings)
                 GetOrangeButtonEighth().Visible = True
@@ -65,14 +65,14 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
                     Plot.ApplyPlotSubType(_plotSettings.Params.PlotSubType)
                     _plotSettings.InString = Plot.SaveSettings()
                 End If
-                DoubleScreenSet()
+                SetupMessageTitles()
                 Plot.LoadSettings(_plotSettings.InString)
                 GetOrangeButtonEighth().Visible = False
                 GetResetButton().Text = StringTable.ReadString(76494)
             Case Else
                 Plot.PlotSubType = _plotSettings.Params.PlotSubType
                 Plot.ApplyPlotSubType(_plotSettings.Params.PlotSubType)
-                DoubleScreenSet()
+                SetupMessageTitles()
                 ScatterPlot3DModule.GenerateGridData(Plot.Limits, _plotSettings)
                 GetOrangeButtonEighth().Visible = True
                 GetResetButton().Text = StringTable.ReadString(76433)

@@ -212,11 +212,11 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 		' Subtype, axis labels and min/max deltas are set before PlotPlot draws from them.
 		Plot.ApplyPlotSubType(_plotSettings.Params.PlotSubType)
 		AxisHelper.AssignOneAxisNamesAndLabels(Plot.Axis, _plotSettings.Params.Labels)
-		SetOneAxisMinMaxDeltas()
+		SetupMessageTitles()
 		' _intValue23 is 1 only while PlotPlot runs; with no Try/Finally an exception leaves it at
 		' 1 and the wait cursor shown.
 		_intValue23 = 1
-		PlotPlot()
+		EventLinks()
 		_intValue23 = 0
 		Cursor.Current = Cursors.Default
 		RedrawChart(False)
@@ -240,7 +240,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 				Plot.PlotSubType = _plotSettings.Params.PlotSubType
 				Plot.LoadSettings(FormatTextConverter.xSPLDeobFromBytes64(i))
 				_intValue23 = 1
-				PlotPlot()
+				EventLinks()
 				_intValue23 = 0
 				RedrawChart(False)
 				' The reader is closed only after the redraw, so an exception earlier leaves the

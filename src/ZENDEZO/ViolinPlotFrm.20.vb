@@ -140,7 +140,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
 	Private Sub ApplyPlotSettings()
 		' Formtype is set first so that Initialize runs with it.
 		_violinPlot.Formtype = FormType
-		_violinPlot.Initialize()
+		_violinPlot.Initialize(FormType, DataInputType)
 		_controlsVisible = True
 		' Every plot panel is set visible here. The case below does not hide the others.
 		Panel66.Visible = _controlsVisible
