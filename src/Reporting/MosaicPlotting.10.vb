@@ -80,8 +80,8 @@ Partial Module MosaicPlotting
 			PD.BackgroundFrame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 4, Color.Black)
 			PD.BackgroundFrameAddEnds.SetActive(0)
 
-			PD.BackgroundFill.Initialize(Color.White)
-			PD.InteriorFill.Initialize(Color.White)
+			PD.BackgroundFill.Reset(Color.White)
+			PD.InteriorFill.Reset(Color.White)
 
 			PD.BackgroundTransparency = 0
 			PD.InteriorTransparency = 0
@@ -142,7 +142,7 @@ Partial Module MosaicPlotting
 				Legend.EntryOrder(J) = J
 			Next
 
-			Legend.Fill.Initialize(Color.White)
+			Legend.Fill.Reset(Color.White)
 			Legend.Frame.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 1, Color.Black)
 			Legend.FrameAddEnds.SetActive(0)
 

@@ -368,7 +368,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
         If _isEditing Then
             Dim TempLB As ListBox = CheckedItemsList
             Call ChartHelpers.SetMultiColumnCount(TempLB, CInt(SpinBox2.Value))
-            Call CheckedItemsList(CType(TempLB, CheckedListBox))
+            CheckedItemsList = CType(TempLB, CheckedListBox)
         End If
     End Sub
 

@@ -18,7 +18,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
     Dim valuesList As ListBox = CheckedItemsList()
     ChartHelpers.SetMultiColumnCount(valuesList, CInt(SpinBox2.Value))
 
-    CheckedItemsList(CType(valuesList, CheckedListBox))
+    CheckedItemsList = CType(valuesList, CheckedListBox)
     _isRangeMode = True
   End Sub
 

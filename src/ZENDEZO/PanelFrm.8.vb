@@ -981,7 +981,7 @@ RepeatProcedure:
                             newProc.LoadPanelDesign(ProcIdNum, PanelObjects, Me)
                         Case 523
                             Dim newProc As New GSOneMeanTNI
-                            newProc.RunAnalysis(ProcIdNum, PanelObjects, Me)
+                            newProc.Report(ProcIdNum, PanelObjects, Me)
                         Case 524
                             Dim newProc As New GSOneMeanTSM
                             newProc.BuildGroupSequentialDesign(ProcIdNum, PanelObjects, Me)
@@ -993,7 +993,7 @@ RepeatProcedure:
                             newProc.LoadDesignParameters(ProcIdNum, PanelObjects, Me)
                         Case 527
                             Dim newProc As New GSOnePropSM
-                            newProc.RunAnalysis(ProcIdNum, PanelObjects, Me)
+                            newProc.PowerDesignGSOnePropSM(ProcIdNum, PanelObjects, Me)
                         Case 528
                             Dim newProc As New GSTwoPoissons
                             newProc.BuildStageDesign(ProcIdNum, PanelObjects, Me)

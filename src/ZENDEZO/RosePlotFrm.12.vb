@@ -116,7 +116,7 @@ Partial Public NotInheritable Class RosePlotFrm
     Private Sub HandleExCustomChecked(ByVal Obj As Object, ByVal e As EventArgs)
         If _handlersActive = False Then Exit Sub
 
-        If LogRadio.Checked = True Then
+        If radioExampleAuto.Checked = True Then
             With _rosePlot
                 .Extents.Custom = 0
             End With

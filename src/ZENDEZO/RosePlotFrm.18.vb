@@ -744,17 +744,17 @@ Partial Public NotInheritable Class RosePlotFrm
         If Not _handlersActive Then
             Select Case _rosePlot.Extents.Custom
                 Case 0
-                    Me.LogRadio.Checked = True
+                    Me.radioExampleAuto.Checked = True
                     Me.ToolPanel.Enabled = False
                 Case 1
-                    Me.LinearRadio.Checked = True
+                    Me.radioExampleCustom.Checked = True
                     Me.ToolPanel.Enabled = True
             End Select
             ' The CheckedChanged handler is attached only after Checked has been set from
             ' Ex.Custom. That way, loading the stored value does not run HandleExCustomChecked. If
             ' this line moved above the Select Case, the load itself would fire the handler and
             ' act as if the user had switched the radio.
-            AddHandler Me.LogRadio.CheckedChanged, AddressOf Me.HandleExCustomChecked
+            AddHandler Me.radioExampleAuto.CheckedChanged, AddressOf Me.HandleExCustomChecked
         End If
         actionButton = Me.Button2
         Me.WireButtonClick(actionButton)

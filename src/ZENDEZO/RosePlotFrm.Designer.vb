@@ -391,7 +391,6 @@ Partial NotInheritable Class RosePlotFrm
     Friend WithEvents UnitComboBox2 As RenlevoControls.ComboBoxNC
     Friend WithEvents ValueComboBox As RenlevoControls.ComboBoxNC
     Friend WithEvents XAxisLine As RenlevoControls.HeadingLine
-    Friend WithEvents LinearRadio As RenlevoControls.RadioButtonNC
 
     Friend Function GetButtonOrange2() As RenlevoControls.ButtonOrange
         Return ButtonOrange2
@@ -2112,7 +2111,6 @@ Partial NotInheritable Class RosePlotFrm
         Me.UnitComboBox2 = New RenlevoControls.ComboBoxNC()
         Me.ValueComboBox = New RenlevoControls.ComboBoxNC()
         Me.XAxisLine = New RenlevoControls.HeadingLine()
-        Me.LinearRadio = New RenlevoControls.RadioButtonNC()
         Me._tabPanel12.SuspendLayout()
         Me.tabControlNc1.SuspendLayout()
         Me.PanelFormBack1.SuspendLayout()
@@ -3373,7 +3371,6 @@ Partial NotInheritable Class RosePlotFrm
         Me._tabPanel12.Controls.Add(Me.LegendPanel2)
         Me._tabPanel12.Controls.Add(Me.ListBox1)
         Me._tabPanel12.Controls.Add(Me.LogRadio)
-        Me._tabPanel12.Controls.Add(Me.LinearRadio)
         Me._tabPanel12.Controls.Add(Me.MainCheckBox)
         Me._tabPanel12.Controls.Add(Me.NcPanel)
         Me._tabPanel12.Controls.Add(Me.NextButton)
@@ -5534,7 +5531,6 @@ Partial NotInheritable Class RosePlotFrm
         Me.UnitComboBox2.Name = "UnitComboBox2"
         Me.ValueComboBox.Name = "ValueComboBox"
         Me.XAxisLine.Name = "XAxisLine"
-        Me.LinearRadio.Name = "LinearRadio"
         '
         'RosePlotFrm
         '
