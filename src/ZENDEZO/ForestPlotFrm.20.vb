@@ -990,7 +990,7 @@ Partial Public Class ForestPlotFrm
                     GetAutoExampleRadio().Checked = True
                     GetFooterPanel().Enabled = False
                 Case 1
-                    CustomExampleRadio.Checked = True
+                    _radioExampleCustom.Checked = True
                     GetFooterPanel().Enabled = True
             End Select
             ' Only the auto radio is wired. CheckedChanged also fires when a radio is unchecked,

@@ -662,7 +662,6 @@ Partial Public NotInheritable Class ForestPlotFrm
     Friend WithEvents pnlYGridShowMaj As RenlevoControls.PanelNC
     Friend WithEvents pnlYGridShowMin As RenlevoControls.PanelNC
     Friend WithEvents pnlZeroLine As RenlevoControls.PanelNC
-    Friend WithEvents CustomExampleRadio As RenlevoControls.RadioButtonNC
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
@@ -2282,7 +2281,6 @@ Partial Public NotInheritable Class ForestPlotFrm
         Me.WeightComboBox = New RenlevoControls.ComboBoxNC()
         Me.WidthSourceCombo = New RenlevoControls.ComboBoxNC()
         Me.WidthSpin = New RenlevoControls.SpinBoxNC()
-        Me.CustomExampleRadio = New RenlevoControls.RadioButtonNC()
         Me.SuspendLayout()
         Me._btnAddComment.Name = "_btnAddComment"
         Me._btnAddSymbol.Name = "_btnAddSymbol"
@@ -3739,7 +3737,6 @@ Partial Public NotInheritable Class ForestPlotFrm
         Me.WeightComboBox.Name = "WeightComboBox"
         Me.WidthSourceCombo.Name = "WidthSourceCombo"
         Me.WidthSpin.Name = "WidthSpin"
-        Me.CustomExampleRadio.Name = "CustomExampleRadio"
         Me._panelFormBack1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Controls.Add(Me._panelFormBack1)
         Me.MainTabs.TabPages.Add(Me._tabPage1)

@@ -298,7 +298,7 @@ Namespace ZENDEZO
                         RadioExampleAuto.Checked = True
                         PanelNC222.Enabled = False
                     Case 1
-                        RadioExampleCustom.Checked = True
+                        _radioExampleCustom.Checked = True
                         PanelNC222.Enabled = True
                 End Select
                 AddHandler RadioExampleAuto.CheckedChanged, AddressOf OnCustomModeChanged

@@ -550,7 +550,6 @@ Partial NotInheritable Class PieChartFrm
     Friend WithEvents TextBoxThird As RenlevoControls.TextBoxNC
     Friend WithEvents txtLabelsOutText As RenlevoControls.TextBoxNC
     Friend WithEvents txtLegendTitle As RenlevoControls.TextBoxNC
-    Friend WithEvents RadioExampleCustom As RenlevoControls.RadioButtonNC
 
     Friend Function GetButton6() As RenlevoControls.ButtonNC
         Return Button6
@@ -2528,7 +2527,6 @@ Partial NotInheritable Class PieChartFrm
         Me.TextBoxThird = New RenlevoControls.TextBoxNC()
         Me.txtLabelsOutText = New RenlevoControls.TextBoxNC()
         Me.txtLegendTitle = New RenlevoControls.TextBoxNC()
-        Me.RadioExampleCustom = New RenlevoControls.RadioButtonNC()
         Me.tabPanel12.SuspendLayout()
         Me.FormBackPanel.SuspendLayout()
         Me.PageTabControl.SuspendLayout()
@@ -4352,7 +4350,6 @@ Partial NotInheritable Class PieChartFrm
         Me.tabPanel12.Controls.Add(Me.RadioButtonTwentieth)
         Me.tabPanel12.Controls.Add(Me.RadioButtonTwentyFirst)
         Me.tabPanel12.Controls.Add(Me.RadioExampleAuto)
-        Me.tabPanel12.Controls.Add(Me.RadioExampleCustom)
         Me.tabPanel12.Controls.Add(Me.ShowLegendCheck)
         Me.tabPanel12.Controls.Add(Me.ShowValuesCheck)
         Me.tabPanel12.Controls.Add(Me.SpinBox1)
@@ -6747,7 +6744,6 @@ Partial NotInheritable Class PieChartFrm
         Me.TextBoxThird.Name = "TextBoxThird"
         Me.txtLabelsOutText.Name = "txtLabelsOutText"
         Me.txtLegendTitle.Name = "txtLegendTitle"
-        Me.RadioExampleCustom.Name = "RadioExampleCustom"
         '
         'PieChartFrm
         '
