@@ -184,33 +184,33 @@ Partial Public NotInheritable Class MetaDisplay3DFrm
             Case Enums._FormType.ScatterPlot3DFrm
                 ' LoadLayoutFlag is 1 only while UpdateGraph runs and is set back to 0 right after
                 ' it.
-                My.Forms.ScatterPlot3DFrm.ChartData.Layout3D = CurrentView.Clone()
-                My.Forms.ScatterPlot3DFrm.LoadLayoutFlag = 1
-                My.Forms.ScatterPlot3DFrm.UpdateGraph()
-                My.Forms.ScatterPlot3DFrm.LoadLayoutFlag = 0
+                My.Forms.ScatterPlot3DFrm.Plot.Layout3D = CurrentView.Clone()
+                My.Forms.ScatterPlot3DFrm._intValue23 = 1
+                My.Forms.ScatterPlot3DFrm.ApplyLayout3D()
+                My.Forms.ScatterPlot3DFrm._intValue23 = 0
 
                 ' The projection is applied after UpdateGraph, so it acts on the chart as it was
                 ' just rebuilt.
-                ChartBuilder.ApplyProjectionSettings(CurrentView, _isAutoSpinning, My.Forms.ScatterPlot3DFrm.ChartView.Charts(0))
-                My.Forms.ScatterPlot3DFrm.ChartView.Refresh()
+                ChartBuilder.ApplyProjectionSettings(CurrentView, _isAutoSpinning, My.Forms.ScatterPlot3DFrm.Chart1.Charts(0))
+                My.Forms.ScatterPlot3DFrm.Chart1.Refresh()
 
             Case Enums._FormType.SurfacePlot3DFrm
-                My.Forms.SurfacePlot3DFrm.ChartData.Layout3D = CurrentView.Clone()
-                My.Forms.SurfacePlot3DFrm.LoadLayoutFlag = 1
-                My.Forms.SurfacePlot3DFrm.UpdateGraph()
-                My.Forms.SurfacePlot3DFrm.LoadLayoutFlag = 0
+                My.Forms.SurfacePlot3DFrm.SurfacePlot.Layout3D = CurrentView.Clone()
+                My.Forms.SurfacePlot3DFrm._loadState = 1
+                My.Forms.SurfacePlot3DFrm.ApplyLayout3DSettings()
+                My.Forms.SurfacePlot3DFrm._loadState = 0
 
-                ChartBuilder.ApplyProjectionSettings(CurrentView, _isAutoSpinning, My.Forms.SurfacePlot3DFrm.ChartView.Charts(0))
-                My.Forms.SurfacePlot3DFrm.ChartView.Refresh()
+                ChartBuilder.ApplyProjectionSettings(CurrentView, _isAutoSpinning, My.Forms.SurfacePlot3DFrm.ChartControl.Charts(0))
+                My.Forms.SurfacePlot3DFrm.ChartControl.Refresh()
 
             Case Enums._FormType.BarChart3DFrm1, Enums._FormType.BarChart3DFrm2
-                My.Forms.BarChart3DFrm.ChartData.Layout3D = CurrentView.Clone()
-                My.Forms.BarChart3DFrm.LoadLayoutFlag = 1
-                My.Forms.BarChart3DFrm.UpdateGraph()
-                My.Forms.BarChart3DFrm.LoadLayoutFlag = 0
+                My.Forms.BarChart3DFrm.Chart.Layout3D = CurrentView.Clone()
+                My.Forms.BarChart3DFrm.LoadStage = 1
+                My.Forms.BarChart3DFrm.LoadLayoutValues()
+                My.Forms.BarChart3DFrm.LoadStage = 0
 
-                ChartBuilder.ApplyProjectionSettings(CurrentView, _isAutoSpinning, My.Forms.BarChart3DFrm.ChartView.Charts(0))
-                My.Forms.BarChart3DFrm.ChartView.Refresh()
+                ChartBuilder.ApplyProjectionSettings(CurrentView, _isAutoSpinning, My.Forms.BarChart3DFrm.ChartControl.Charts(0))
+                My.Forms.BarChart3DFrm.ChartControl.Refresh()
         End Select
     End Sub
 
