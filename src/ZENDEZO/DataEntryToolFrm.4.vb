@@ -289,7 +289,7 @@ Partial Public NotInheritable Class DataEntryToolFrm
         Else
             Combine = CombineType.[Or]
         End If
-        Filt.Initialize(Combine)
+        Filt.Initialize() : Filt.ConditionCombineType = Combine
 
         '
         ' ---------------------------
@@ -314,7 +314,7 @@ Partial Public NotInheritable Class DataEntryToolFrm
             ' Add each to the list
             ' ----------------------
             For C = 1 To _fieldCount
-                VarFilt.Initialize(CombineType.[And])
+                VarFilt.Initialize() : VarFilt.ConditionCombineType = CombineType.[And]
                 ' Each grid row holds the typed criterion for one field in column 3.
                 FilterEvaluator.ParseVariableFilter(CStr(ProcDataHelpers.GetCellValue(GridSheet, C, 3)), GlobalSettings.ColumnNames(_fieldIndexes(C)), VarFilt)
 

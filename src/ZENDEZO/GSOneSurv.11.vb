@@ -169,12 +169,12 @@ Partial Public NotInheritable Class GSOneSurv
 				' Lo so that Eff1 is always the efficacy-side bound. Any other direction leaves
 				' all four bounds at their defaults.
 				Select Case Looks(k).BE.TestDirection
-					Case TestDirectionEnum.Upper
+					Case Enums.TAIL.ABOVE
 						.Eff1 = Looks(k).BE.HiBndZ(i)
 						.Eff2 = Looks(k).BH.LoBndZ(i)
 						.Fut1 = Looks(k).BFE.LoBndZ(i)
 						.Fut2 = Looks(k).BFH.HiBndZ(i)
-					Case TestDirectionEnum.Lower
+					Case Enums.TAIL.BELOW
 						.Eff1 = Looks(k).BE.LoBndZ(i)
 						.Eff2 = Looks(k).BH.HiBndZ(i)
 						.Fut1 = Looks(k).BFE.HiBndZ(i)
@@ -352,12 +352,12 @@ Partial Public NotInheritable Class GSOneSurv
 			ReDim Plot(i).GS(0)
 			With Plot(i).GS(0)
 				Select Case Looks(k).BE.TestDirection
-					Case TestDirectionEnum.Upper
+					Case Enums.TAIL.ABOVE
 						.Eff1 = Looks(k).BE.HiBndZ(i)
 						.Eff2 = Looks(k).BH.LoBndZ(i)
 						.Fut1 = Looks(k).BFE.LoBndZ(i)
 						.Fut2 = Looks(k).BFH.HiBndZ(i)
-					Case TestDirectionEnum.Lower
+					Case Enums.TAIL.BELOW
 						.Eff1 = Looks(k).BE.LoBndZ(i)
 						.Eff2 = Looks(k).BH.HiBndZ(i)
 						.Fut1 = Looks(k).BFE.HiBndZ(i)

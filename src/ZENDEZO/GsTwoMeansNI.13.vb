@@ -133,12 +133,12 @@ Partial Public NotInheritable Class GSTwoMeansNI
                 ' efficacy from BE's high side and BH's low side, and futility from BFE's low side
                 ' and BFH's high side. LowerTail mirrors each one.
                 Select Case _looks(C).BE.TestDirection
-                    Case TestDirectionType.UpperTail
+                    Case Enums.TAIL.ABOVE
                         .GS(0).Eff1 = _looks(C).BE.HiBndZ(i)
                         .GS(0).Eff2 = _looks(C).BH.LoBndZ(i)
                         .GS(0).Fut1 = _looks(C).BFE.LoBndZ(i)
                         .GS(0).Fut2 = _looks(C).BFH.HiBndZ(i)
-                    Case TestDirectionType.LowerTail
+                    Case Enums.TAIL.BELOW
                         .GS(0).Eff1 = _looks(C).BE.LoBndZ(i)
                         .GS(0).Eff2 = _looks(C).BH.HiBndZ(i)
                         .GS(0).Fut1 = _looks(C).BFE.HiBndZ(i)
