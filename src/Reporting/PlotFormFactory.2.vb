@@ -44,7 +44,7 @@ Partial Module PlotFormFactory
                 Case ZENDEZO.Enums._FormType.BoxPlotFrm2, ZENDEZO.Enums._FormType.BoxPlotFrm1, ZENDEZO.Enums._FormType.DotPlotFrm1, ZENDEZO.Enums._FormType.DotPlotFrm2, ZENDEZO.Enums._FormType.PercentileFrm1, ZENDEZO.Enums._FormType.PercentileFrm2, ZENDEZO.Enums._FormType.DensityPlotFrm1, ZENDEZO.Enums._FormType.DensityPlotFrm2, ZENDEZO.Enums._FormType.ErrorBarFrm1, ZENDEZO.Enums._FormType.ErrorBarFrm2, ZENDEZO.Enums._FormType.HistogramFrm1, ZENDEZO.Enums._FormType.HistogramFrm2, ZENDEZO.Enums._FormType.ComboFrm1, ZENDEZO.Enums._FormType.ComboFrm2
                     Dim frm As ZENDEZO.BoxPlotFrm = AppHost.ActiveDataFactory.GetBoxPlotFrm()
                     frm._plotCountE = 0
-                    frm._barType = CType(settings.Clone, LegendStructures.BarType)
+                    frm.DefaultBarType = CType(settings.Clone, LegendStructures.BarType)
                     frm.GhostReset()
                 Case ZENDEZO.Enums._FormType.DblDendroFrm, ZENDEZO.Enums._FormType.ViolinPlotFrm2
                     Dim frm As ZENDEZO.ViolinPlotFrm = AppHost.ActiveDataFactory.GetViolinPlotFrm()

@@ -89,7 +89,7 @@ Namespace Reporting
                         ChartHelpers.ShowAndRestoreForm(Frm)
                         Factory.SetGrdForm(CType(Frm, GrdFrm))
                         ' The data entry tool window is refreshed as well when this form is shown.
-                        AppHost.Forms.GetDataEntryToolForm().UpdateDisplay()
+                        AppHost.Forms.GetDataEntryToolForm().ShowEntryDialog()
                     Case FormCode.Macro
                         GlobalSettings.ProcedureEntries(ProcId).OpenCount = 1
                         Factory = AppHost.Forms

@@ -63,7 +63,7 @@ Partial Public NotInheritable Class CFPlotFrm
     End Sub
 
     Private Sub PickSymbolColor(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim TPB As RENLEVO1.SplitButton = CType(sender, RENLEVO1.SplitButton)
+        Dim TPB As RenlevoControls.SplitButton = CType(sender, RenlevoControls.SplitButton)
         PlotRenderer3.LoadExtendedButtons(TPB)
     End Sub
 

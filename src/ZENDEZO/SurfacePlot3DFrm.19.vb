@@ -297,7 +297,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 
   Private Sub WireButtonClick(ByRef button As Button)
     If Not _eventsEnabled Then
-      AddHandler button.Click, AddressOf OnButtonClicked
+      AddHandler button.Click, AddressOf HistoryClick
     End If
   End Sub
 
@@ -482,7 +482,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 
   Private Sub InitLineGroupsSplitButton(ByRef splitButton As SplitButton, ByRef lineGroups As LegendStructures.LineGroupsStructure)
     If Not _eventsEnabled Then
-      AddHandler splitButton.GetWindowReady, AddressOf OnLineStyleReset
+      AddHandler splitButton.GetWindowReady, AddressOf HandleSplitButtonLayout
       AddHandler splitButton.ButtonClicked, AddressOf HandleLineSelection
       AddHandler splitButton.CustomButtonClicked, AddressOf HandleLineStyleClick
     End If

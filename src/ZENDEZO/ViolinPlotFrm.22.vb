@@ -576,7 +576,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
             ' Handlers are attached once; the symbol is drawn into the button's current image on
             ' every call.
             AddHandler SplitBtn.ButtonClicked, AddressOf HandleSymbolImageChanged
-            AddHandler SplitBtn.CustomButtonClicked, AddressOf HandleCustomSymbolClick
+            AddHandler SplitBtn.CustomButtonClicked, AddressOf ExtraSymbolColor_Click_1
             AddHandler SplitBtn.GetWindowReady, AddressOf HandleItemClick
         End If
         PlotFormFactory.DrawSymbolImage(3, HoldSym, SplitBtn.Image)

@@ -96,7 +96,7 @@ Partial Public NotInheritable Class SurviveFrm
                     'Has the time period changed?
                     If _survivalMode.NumUnits > 0 Then 'changes rates & proportions
                         _survivalMode.RateSub = _survivalMode.RateMain / _survivalMode.NumUnits
-                        _survivalMode.PropSub = FindProp(_survivalMode.NumUnits, _survivalMode.PropMain)
+                        _survivalMode.PropSub = ComputeR(_survivalMode.NumUnits, _survivalMode.PropMain)
                     Else
                         m_ToRecalc = -1
 
@@ -129,7 +129,7 @@ Partial Public NotInheritable Class SurviveFrm
 
                     'Has the time period changed?
                     If _survivalMode.NumUnits > 0 Then 'changes rates & proportions
-                        _survivalMode.PropSub = FindProp(_survivalMode.NumUnits, _survivalMode.PropMain)
+                        _survivalMode.PropSub = ComputeR(_survivalMode.NumUnits, _survivalMode.PropMain)
                     Else
                         m_ToRecalc = -1
 
@@ -141,7 +141,7 @@ Partial Public NotInheritable Class SurviveFrm
                     If _survivalMode.NumUnits > 0 Then 'changes rates & proportions
                         ' The reverse conversion passes 1 / NumUnits to FindProp, in place of the
                         ' NumUnits used when going from PropMain to PropSub.
-                        _survivalMode.PropMain = FindProp(1 / (_survivalMode.NumUnits), _survivalMode.PropSub)
+                        _survivalMode.PropMain = ComputeR(1 / (_survivalMode.NumUnits), _survivalMode.PropSub)
                     Else
                         m_ToRecalc = -1
 
