@@ -122,6 +122,10 @@ Partial Public NotInheritable Class InformationFrm
         MessageLabel.Text = ""
         OptionCheckBox.Visible = False
         ButtonPanel.Controls.Clear()
+        Dim btn As New System.Windows.Forms.Button()
+        btn.Text = System.Windows.Forms.DialogResult.OK.ToString()
+        AddHandler btn.Click, Sub() Close()
+        ButtonPanel.Controls.Add(btn)
         Show(owner)
     End Sub
 
