@@ -58,8 +58,8 @@ Partial Class ViolinPlotFrm
     Friend WithEvents btnBottomAxisLine As RenlevoControls.SplitButton
 
     Friend WithEvents BackgroundFillSplitBut As RenlevoControls.SplitButton
-    Friend WithEvents BoxConnectBetween50Button As RenlevoControls.ButtonNC
-    Friend WithEvents BoxConnectBetweenMeansButton As RenlevoControls.ButtonNC
+    Friend WithEvents BoxConnectBetween50Button As RenlevoControls.SplitButton
+    Friend WithEvents BoxConnectBetweenMeansButton As RenlevoControls.SplitButton
     Friend WithEvents Button01 As RenlevoControls.ButtonNC
     Friend WithEvents Button012 As RenlevoControls.ButtonNC
     Friend WithEvents Button02 As RenlevoControls.ButtonNC
@@ -408,7 +408,7 @@ Partial Class ViolinPlotFrm
     Friend WithEvents FirstAxisGridMajorButton As RenlevoControls.SplitButton
     Friend WithEvents FirstAxisGridMinorButton As RenlevoControls.SplitButton
     Friend WithEvents FirstAxisLineButton As RenlevoControls.SplitButton
-    Friend WithEvents FirstBoxSideConnectButton As RenlevoControls.ButtonNC
+    Friend WithEvents FirstBoxSideConnectButton As RenlevoControls.SplitButton
     Friend WithEvents FirstGridLine1Button As RenlevoControls.SplitButton
     Friend WithEvents FirstGridLine2Button As RenlevoControls.SplitButton
     Friend WithEvents FirstRadioButton As RenlevoControls.RadioButtonNC
@@ -558,7 +558,7 @@ Partial Class ViolinPlotFrm
     Friend WithEvents RunButton2 As RenlevoControls.ButtonNC
     Friend WithEvents SecondAxisLineButton As RenlevoControls.SplitButton
     Friend WithEvents SecondBlueBorderPanel As RenlevoControls.PanelNC
-    Friend WithEvents SecondBoxSideConnectButton As RenlevoControls.ButtonNC
+    Friend WithEvents SecondBoxSideConnectButton As RenlevoControls.SplitButton
     Friend WithEvents SecondGridLine1Button As RenlevoControls.SplitButton
     Friend WithEvents SecondGridLine2Button As RenlevoControls.SplitButton
     Friend WithEvents SecondNcButton As RenlevoControls.ButtonNC
@@ -727,6 +727,14 @@ Partial Class ViolinPlotFrm
     Friend WithEvents TitleTextBox2 As RenlevoControls.TextBoxNC
     Friend WithEvents DropDownDensityShape As RenlevoControls.ComboBoxNC
     Friend WithEvents DropDownDensitySmoothType As RenlevoControls.ComboBoxNC
+    Friend WithEvents CheckBox26 As RenlevoControls.CheckBoxNC
+    Friend WithEvents PanelControl43 As RenlevoControls.PanelNC
+    Friend WithEvents Panel75 As RenlevoControls.PanelNC
+    Friend WithEvents PanelControl47 As RenlevoControls.PanelNC
+    Friend WithEvents PanelControl49 As RenlevoControls.PanelNC
+    Friend WithEvents Panel25 As RenlevoControls.PanelNC
+    Friend WithEvents PanelControl51 As RenlevoControls.PanelNC
+    Friend WithEvents PanelControl55 As RenlevoControls.PanelNC
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
@@ -1005,8 +1013,8 @@ Partial Class ViolinPlotFrm
         Me.BinCountSpinBox2 = New RenlevoControls.SpinBoxNC()
         Me.BottomAxisLabel = New RenlevoControls.LabelNC()
         Me.BottomPanel = New RenlevoControls.PanelNC()
-        Me.BoxConnectBetween50Button = New RenlevoControls.ButtonNC()
-        Me.BoxConnectBetweenMeansButton = New RenlevoControls.ButtonNC()
+        Me.BoxConnectBetween50Button = New RenlevoControls.SplitButton()
+        Me.BoxConnectBetweenMeansButton = New RenlevoControls.SplitButton()
         Me.BrowseButton = New RenlevoControls.ButtonNC()
         Me.Btn_AddComment = New RenlevoControls.ButtonNC()
         Me.Btn_AddLine = New RenlevoControls.ButtonNC()
@@ -2071,7 +2079,7 @@ Partial Class ViolinPlotFrm
         Me.FirstAxisGridMajorButton = New RenlevoControls.SplitButton()
         Me.FirstAxisGridMinorButton = New RenlevoControls.SplitButton()
         Me.FirstAxisLineButton = New RenlevoControls.SplitButton()
-        Me.FirstBoxSideConnectButton = New RenlevoControls.ButtonNC()
+        Me.FirstBoxSideConnectButton = New RenlevoControls.SplitButton()
         Me.FirstGridLine1Button = New RenlevoControls.SplitButton()
         Me.FirstGridLine2Button = New RenlevoControls.SplitButton()
         Me.FirstRadioButton = New RenlevoControls.RadioButtonNC()
@@ -2910,7 +2918,7 @@ Partial Class ViolinPlotFrm
         Me.SearchTextBox = New RenlevoControls.TextBoxNC()
         Me.SecondAxisLineButton = New RenlevoControls.SplitButton()
         Me.SecondBlueBorderPanel = New RenlevoControls.PanelNC()
-        Me.SecondBoxSideConnectButton = New RenlevoControls.ButtonNC()
+        Me.SecondBoxSideConnectButton = New RenlevoControls.SplitButton()
         Me.SecondGridLine1Button = New RenlevoControls.SplitButton()
         Me.SecondGridLine2Button = New RenlevoControls.SplitButton()
         Me.SecondNcButton = New RenlevoControls.ButtonNC()
@@ -3415,6 +3423,14 @@ Partial Class ViolinPlotFrm
         Me.YAxisLabel = New RenlevoControls.LabelNC()
         Me.ZoomInMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ZoomOutMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CheckBox26 = New RenlevoControls.CheckBoxNC()
+        Me.PanelControl43 = New RenlevoControls.PanelNC()
+        Me.Panel75 = New RenlevoControls.PanelNC()
+        Me.PanelControl47 = New RenlevoControls.PanelNC()
+        Me.PanelControl49 = New RenlevoControls.PanelNC()
+        Me.Panel25 = New RenlevoControls.PanelNC()
+        Me.PanelControl51 = New RenlevoControls.PanelNC()
+        Me.PanelControl55 = New RenlevoControls.PanelNC()
         Me.SuspendLayout()
         Me._activeTabPage.Name = "_activeTabPage"
         Me._btnAddLine.Name = "_btnAddLine"
@@ -6029,6 +6045,14 @@ Partial Class ViolinPlotFrm
         Me.YAxisLabel.Name = "YAxisLabel"
         Me.ZoomInMenuItem.Name = "ZoomInMenuItem"
         Me.ZoomOutMenuItem.Name = "ZoomOutMenuItem"
+        Me.CheckBox26.Name = "CheckBox26"
+        Me.PanelControl43.Name = "PanelControl43"
+        Me.Panel75.Name = "Panel75"
+        Me.PanelControl47.Name = "PanelControl47"
+        Me.PanelControl49.Name = "PanelControl49"
+        Me.Panel25.Name = "Panel25"
+        Me.PanelControl51.Name = "PanelControl51"
+        Me.PanelControl55.Name = "PanelControl55"
         Me.PanelFormBack1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Controls.Add(Me.PanelFormBack1)
         Me.MainTabControl.TabPages.Add(Me._activeTabPage)
@@ -6163,6 +6187,18 @@ Partial Class ViolinPlotFrm
 
     Friend Function GetComboBoxControl30() As RenlevoControls.ComboBoxNC
         Return ComboBoxControl30
+    End Function
+
+    Friend Function GetLabel32() As RenlevoControls.LabelNC
+        Return Label32
+    End Function
+
+    Friend Function GetLabel47() As RENLEVO1.LabelNC
+        Return Label47
+    End Function
+
+    Friend Function GetLabelControl31() As RenlevoControls.LabelNC
+        Return LabelControl31
     End Function
 
     Friend Function GetRunButton() As RenlevoControls.ButtonNC
