@@ -184,7 +184,7 @@ Friend Module CrosstabCalculator
                     Next row
                 ElseIf AppHost.Forms.GetActiveForm().GroupSettings.GroupByON And AppHost.Forms.GetActiveForm().GroupSettings.Active > 0 Then
                     For row = 1 To numRows
-                        If ProcDataHelpers.IsRowIncluded(row) Then
+                        If CellClassifier.IsRowIncluded(row) Then
                             rowBreak(row) = 1
                         Else
                             rowBreak(row) = 0

@@ -34,17 +34,6 @@ Namespace Reporting
 			ApplyColumnCellType(col, False)
 		End Sub
 
-		''' <summary>
-		''' True when row (1-based) falls in the group that is being reported now: its values of
-		''' the group-by columns are those of group GroupIndex of the data window's group-by
-		''' system.
-		''' </summary>
-		Public Function IsRowIncluded(ByVal row As Integer) As Boolean
-			With AppHost.ActiveDataFactory.GetActiveForm().GroupSettings
-				Return CellClassifier.ClassifyRowGroup(row, .Bp, .Break, .BreakValues) = .GroupIndex
-			End With
-		End Function
-
 	End Module
 
 End Namespace
