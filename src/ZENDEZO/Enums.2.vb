@@ -664,6 +664,12 @@ Partial Public Module Enums
         'Meta-Analysis of Standardized Means
         P542_MetaStdMeans = 542
 
+        ''' <summary>Callers outside a procedure: ApplyGrouping treats any value above 0 as a procedure, so these are 0.</summary>
+        Main = 0
+        None = 0
+        InputData = 0
+        All = 0
+        Rows = 0
     End Enum
 
     '******************** DO NOT TOUCH BELOW ************************************************************************
@@ -1023,6 +1029,13 @@ Partial Public Module Enums
         CircleSymbol = Circle
         Squares = Square
         Diamonds = Diamond
+        Triangles = TriangleUp
+        Stars = SquareStar
+        ''' <summary>Shapes named only by their callers continue the built-in numbers downward.</summary>
+        Auto = -35
+        Untitled3 = -36
+        XYPoint = -37
+        Gcross = -38
     End Enum
 
     Enum _BrushTypes
@@ -1796,6 +1809,9 @@ Partial Public Module Enums
         Z = 2
         XAxis = X
         YAxis = Y
+        ''' <summary>Pair 01 (axes 0 and 1) holds XAxis with YAxis2 and pair 23 holds XAxis2, as BarChart3DFrm's flags and its LogScale(Axis(0), Axis(1)) call number them.</summary>
+        YAxis2 = 1
+        XAxis2 = 3
     End Enum
     Enum _AxisComponents
         ''' <summary>
@@ -2557,6 +2573,53 @@ Partial Public Module Enums
         ScatPlotErrorFrm = 77
         ViolinPlotFrm1 = 78
         ViolinPlotFrm2 = 79
+        ''' <summary>The form types below are named only by their callers; they take distinct numbers from 80 on, in the order listed. ScatterPlotFrm and ScatterPlotErrorFrm open the forms that ScatPlotFrm1 and ScatPlotErrorFrm name.</summary>
+        ScatterPlotFrm = ScatPlotFrm1
+        ScatterPlotErrorFrm = ScatPlotErrorFrm
+        _Table = 80
+        FactypeFrm = 81
+        FactypeFrm2 = 82
+        ParamSimplePlot = 83
+        ParamBoxPlot = 84
+        _BoxPlotStatTables = 85
+        _BoxPlotStatTables2 = 86
+        Prop2StdInfer = 87
+        HeTable = 88
+        ScatterPlotFrm2 = 89
+        ControlChartFrm = 90
+        MultiBarChartFrm = 91
+        RegPredLinesFrm = 92
+        GSPlotFrm = 93
+        ErrorBarFrm1_MultX_OneY = 94
+        ErrorBarFrm1_OneY_Down = 95
+        ErrorBarFrm1_OneY_Up = 96
+        ErrorBarFrm2_MultX_OneY = 97
+        ErrorBarFrm2_OneY_Down = 98
+        DblDendrogramFrm = 99
+        QuantileBoxPlotFrm = 100
+        DiagnosticsFrm = 101
+        PresetChartFrm = 102
+        DescStatsMenu = 103
+        DescProportion = 104
+        DescRate = 105
+        DescCorrelation = 106
+        DescRelativeRisk = 107
+        Linear_Regression_Plots = 108
+        MultipleRSig = 109
+        Multiple_Regression_Plots = 110
+        NeuralNetworks = 111
+        BetaReg = 112
+        CaseControlCohort = 113
+        MetaAnalysis = 114
+        MultinomialRegress = 115
+        ORTHOREG = 116
+        IntervalCensoredKMF = 117
+        NHST = 118
+        PreviewPower2020 = 119
+        PairedTTestEquivSup = 120
+        PairedTTestSup = 121
+        One_Correlation_Rho_1 = 122
+        OneCorrelationSup = 123
     End Enum
     Enum _FuncType
         Raw = 1
@@ -2642,6 +2705,20 @@ Partial Public Module Enums
         None = 0
         PanelFrmNoData = 1
         PanelFrmData = 2
+        ''' <summary>The forms' own names for the three states: 0 opens with defaults and no data, 1 is set by PanelFrm for a plot stored in the panel (the edit-during-run checkbox), 2 is a new plot from a run.</summary>
+        Defaults = None
+        ChangesNoNewPlot = PanelFrmNoData
+        NewPlot = PanelFrmData
+        DatalessInit = None
+        InitGraphicsOnly = PanelFrmNoData
+        LoadInitGraphicsOnly = PanelFrmData
+        [Default] = None
+        Analysis = PanelFrmNoData
+        CheckingAnalysisOnly = PanelFrmData
+        Base = None
+        Develop = PanelFrmNoData
+        AdditionalR = PanelFrmData
+        LoadOldGraphicsInitializationParameters = PanelFrmNoData
     End Enum
     Enum _HistoScale
         Count = 0
@@ -2819,6 +2896,7 @@ Partial Public Module Enums
         TopRightCorner = 14
         BottomLeftCorner = 15
         BottomRightCorner = 16
+        Off = 17
     End Enum
     Enum _LegendSymbolColorFrom
         Petals = 0
@@ -2845,6 +2923,12 @@ Partial Public Module Enums
         DontSwitchDiagonal = 16
         vbHorizontal = Horizontal
         vbVertical = Vertical
+        ''' <summary>The segment sides take the next free numbers in the order listed; DrawGroupedSegment's callers use 0, 2, 3 and 5.</summary>
+        Left = 17
+        Top = 18
+        Right = 19
+        Bottom = 20
+        DiagAlone = 21
     End Enum
     Enum _LineStartType
         Edge = 0
@@ -3017,6 +3101,10 @@ Partial Public Module Enums
         NineAcrossWidth14 = 127
         TenAcrossWidth14 = 128
         ElevenAcrossWidth14 = 129
+        ''' <summary>The three large single-picture sizes take the next free numbers after FourAcrossSmall.</summary>
+        TenInchesTall_Ten_Inches_Wide = 5
+        TenInchesWide_SevenInchesTall = 6
+        SevenInchesTall_Ten_Inches_Wide = 7
     End Enum
     Enum _PlotSubType
         ManyGroups = 0
@@ -3382,6 +3470,13 @@ Partial Public Module Enums
         Slot4 = 4
         Slot5 = 5
         Slot6 = 6
+        ''' <summary>ViolinPlotFrm's names for the kinds LegendRenderer.SetPlotType gives its form types; BoxPlot2 is the unset kind and Density2 takes the next number.</summary>
+        BoxPlot2 = First2
+        ViolinPlot = Third
+        Histogram2 = Fourth
+        Dot2 = Fifth
+        Percentile2 = Sixth
+        Density2 = 6
     End Enum
 #End Region
 

@@ -104,6 +104,7 @@ Partial Public Module Enums
     Enum _VertSpacingType
         MaxOfSymbolAndText = 0
         SymbolHeight = 1
+        FormatSource2 = 2
     End Enum
     Enum _Shape
         Ellipse = 0
