@@ -10,6 +10,8 @@ Namespace RenlevoControls
 
         Public Structure ButtonSlot
             Public Image As Image
+            ''' <summary>The slot's caption, shown on a slot with no picture.</summary>
+            Public Text As String
         End Structure
 
         Public B() As ButtonSlot = New ButtonSlot(1) {}
@@ -78,7 +80,7 @@ Namespace RenlevoControls
             Next
             For i As Integer = 1 To Math.Min(_buttonCount, UBound(B))
                 Dim btn As New Button With {.FlatStyle = FlatStyle.Flat, .Tag = i, .Image = B(i).Image, .BackColor = SystemColors.Window,
-                    .Text = If(B(i).Image Is Nothing, ButtonTextString, ""), .ForeColor = ButtonTextColor, .Font = If(ButtonTextFont, Font),
+                    .Text = If(B(i).Image Is Nothing, If(String.IsNullOrEmpty(B(i).Text), ButtonTextString, B(i).Text), ""), .ForeColor = ButtonTextColor, .Font = If(ButtonTextFont, Font),
                     .Bounds = New Rectangle(BorderWidth + labelW + ((i - 1) Mod cols) * cellW, BorderWidth + ((i - 1) \ cols) * cellH, cellW, cellH)}
                 btn.FlatAppearance.BorderSize = 0
                 AddHandler btn.Click, AddressOf OnGridButtonClick

@@ -63,27 +63,27 @@ Namespace Reporting
                             ' failing.
                             Select Case _analysis.ChartFormat
                                 Case 0
-                                    h = StringTable.GetString(1226243)
+                                    h = StringTable.ReadString(1226243)
                                 Case 1
-                                    h = StringTable.GetString(733450)
+                                    h = StringTable.ReadString(733450)
                             End Select
 
                             AutoReportModule.AppendFormattedNumber(StringTable.ReadString(822198), 0, h, 0, _writerState, 1)
 
                             Select Case _analysis.DepVarFormat
                                 Case 0
-                                    AutoReportModule.AppendFormattedNumber(StringTable.GetString(1225165), 0, StringTable.GetString(1224900), 0, _writerState, 3)
+                                    AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1225165), 0, StringTable.ReadString(1224900), 0, _writerState, 3)
                                 Case 1
-                                    AutoReportModule.AppendFormattedNumber(StringTable.GetString(1225165), 0, StringTable.GetString(1224933), 0, _writerState, 3)
+                                    AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1225165), 0, StringTable.ReadString(1224933), 0, _writerState, 3)
                             End Select
 
                             ca = ""
 
                             Select Case _analysis.OrderColumnFormat
                                 Case 0
-                                    ca = StringTable.GetString(1225451)
+                                    ca = StringTable.ReadString(1225451)
                                 Case 1
-                                    ca = StringTable.GetString(1225460)
+                                    ca = StringTable.ReadString(1225460)
                             End Select
 
                             AutoReportModule.AppendFormattedNumber(StringTable.ReadString(820188), 0, ca, 0, _writerState, 1)

@@ -89,7 +89,7 @@ Partial Public NotInheritable Class Props2corr2014
                 _detailItem.Flag2B = 0
                 _detailItem.Flag99 = 0
                 If _detailItem.Effect.Name2 >= 1 Or _detailItem.Effect.Name2 <= -1 Then
-                    _crossTab.FormError = StringTable.GetString(1300775)
+                    _crossTab.FormError = StringTable.ReadString(1300775)
                     _crossTab.ErrorFlag = 1
                     Exit Sub
                 End If
@@ -103,7 +103,7 @@ Partial Public NotInheritable Class Props2corr2014
                 _detailItem.Flag2B = 0
                 _detailItem.Flag99 = 0
                 If _detailItem.Effect.Name2 >= 1 Or _detailItem.Effect.Name2 <= -1 Then
-                    _crossTab.FormError = StringTable.GetString(1300775)
+                    _crossTab.FormError = StringTable.ReadString(1300775)
                     _crossTab.ErrorFlag = 1
                     Exit Sub
                 End If
@@ -117,7 +117,7 @@ Partial Public NotInheritable Class Props2corr2014
                 _detailItem.Flag1B = 0
                 _detailItem.Flag99 = 0
                 If _detailItem.Effect.Name2 >= 1 Or _detailItem.Effect.Name2 <= -1 Then
-                    _crossTab.FormError = StringTable.GetString(1300775)
+                    _crossTab.FormError = StringTable.ReadString(1300775)
                     _crossTab.ErrorFlag = 1
                     Exit Sub
                 End If
@@ -135,13 +135,13 @@ Partial Public NotInheritable Class Props2corr2014
                 ' example, 0.4 and -0.3 pass.
                 _detailItem.BoundedRange.UpBound = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(487).V(0)))
                 If _detailItem.BoundedRange.UpBound >= 1 Or _detailItem.BoundedRange.UpBound <= 0 Then
-                    _crossTab.FormError = StringTable.GetString(1300874)
+                    _crossTab.FormError = StringTable.ReadString(1300874)
                     _crossTab.ErrorFlag = 1
                     Exit Sub
                 End If
                 _detailItem.BoundedRange.LowBound = SpecialFunctions.ToDouble2(_panelObjects(488).V(0))
                 If _detailItem.BoundedRange.LowBound >= 0 Or _detailItem.BoundedRange.LowBound <= -1 Then
-                    _crossTab.FormError = StringTable.GetString(1300997)
+                    _crossTab.FormError = StringTable.ReadString(1300997)
                     _crossTab.ErrorFlag = 1
                     Exit Sub
                 End If
@@ -216,13 +216,13 @@ Partial Public NotInheritable Class Props2corr2014
                 ' 1. For example, 2.5 and 0.8 pass.
                 _detailItem.TailBoundedRange.UpBound = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(490).V(0)))
                 If _detailItem.TailBoundedRange.UpBound <= 1 Then
-                    _crossTab.FormError = StringTable.GetString(1301215)
+                    _crossTab.FormError = StringTable.ReadString(1301215)
                     _crossTab.ErrorFlag = 1
                     Exit Sub
                 End If
                 _detailItem.TailBoundedRange.LowBound = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(491).V(0)))
                 If _detailItem.TailBoundedRange.LowBound >= 1 Then
-                    _crossTab.FormError = StringTable.GetString(1301302)
+                    _crossTab.FormError = StringTable.ReadString(1301302)
                     _crossTab.ErrorFlag = 1
                     Exit Sub
                 End If
