@@ -227,11 +227,11 @@ Namespace Reporting
 			'Set Title, Line1 and Line2 for Printing
 			[Variant] = 1
 			GlobalSettings.CurrentSheetFormat.Anchored = 0
-			ReportOptions.Ptt.Title = _messages(1)
-			ReportOptions.Ptt.Line1a = _messages(3)
-			ReportOptions.Ptt.Line1b = Header
-			ReportOptions.Ptt.Line2a = _messages(4)
-			ReportOptions.Ptt.Line2b = Heading
+			ElementKind.Ptt.Title = _messages(1)
+			ElementKind.Ptt.Line1a = _messages(3)
+			ElementKind.Ptt.Line1b = Header
+			ElementKind.Ptt.Line2a = _messages(4)
+			ElementKind.Ptt.Line2b = Heading
 			GlobalSettings.CurrentSheetFormat.ActiveFlag = 0
 		End Sub
 

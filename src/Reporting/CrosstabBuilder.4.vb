@@ -282,7 +282,7 @@ Partial Friend NotInheritable Class CrosstabBuilder
                 MatPrintSettings.RowsPerCell = CountNegatives()
                 MatPrintSettings.UnderlineNextToLast = 0
                 MatPrintSettings.BoldRowLabels = 0
-                MatPrintSettings.SectionTreeTitleAdd = ReportOptions.Ptt.Line2b
+                MatPrintSettings.SectionTreeTitleAdd = HeaderInfo.Ptt.Line2b
                 MatPrintSettings.DoubleSpace = StepSize
 
                 BuildRowLabels()
@@ -330,7 +330,7 @@ Partial Friend NotInheritable Class CrosstabBuilder
         ConfigurePrint()  'set up MatPrintType Param fields
         MatPrintSettings.UnderlineNextToLast = 0
         MatPrintSettings.BoldRowLabels = 0
-        MatPrintSettings.SectionTreeTitleAdd = ReportOptions.Ptt.Line2b
+        MatPrintSettings.SectionTreeTitleAdd = HeaderInfo.Ptt.Line2b
         MatPrintSettings.DoubleSpace = StepSize
 
 
@@ -368,7 +368,7 @@ Partial Friend NotInheritable Class CrosstabBuilder
 
                     MatPrintSettings.SectionTitle = MatPrintSettings.SectionTitle + ProcDataHelpers.GetVarDisplayName(SelectedFactors(FactorIndex), BreakParams(1).VariableNames, 0)
 
-                    MatPrintSettings.SectionTreeTitleAdd = ReportOptions.Ptt.Line2b
+                    MatPrintSettings.SectionTreeTitleAdd = HeaderInfo.Ptt.Line2b
 
 
                     MatPrintSettings.ColumnHeading = ProcDataHelpers.GetVarDisplayName(LevelFactors(2), BreakParams(1).VariableNames, 0)
