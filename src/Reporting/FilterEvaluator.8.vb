@@ -32,8 +32,8 @@ Namespace Reporting
                 If ._groupByDefinition.FilterOn AndAlso ._groupByDefinition.HasConditions Then
                     ' Only the first condition's column list is read. A selected column becomes
                     ' Fill and any other filtered column becomes Skip.
-                    For p2 = 1 To ._groupByDefinition.Conditions(0).NumColumns
-                        column = ._groupByDefinition.Conditions(0).Columns(p2)
+                    For p2 = 1 To ._groupByDefinition.Layouts(0).Row
+                        column = ._groupByDefinition.Layouts(0).Values4(p2).VarNo
                         If renderKinds(column) = AppEnums.MissingPolicy.Replace Then
                             renderKinds(column) = AppEnums.MissingPolicy.Fill
                         Else
@@ -108,8 +108,8 @@ Namespace Reporting
 
             With AppHost.ActiveDataFactory.GetActiveForm()
                 If ._groupByDefinition.Filter.NumConditions > 0 Then
-                    For p1 = 1 To ._groupByDefinition.Conditions(0).NumColumns
-                        p2 = ._groupByDefinition.Conditions(0).Columns(p1)
+                    For p1 = 1 To ._groupByDefinition.Layouts(0).Row
+                        p2 = ._groupByDefinition.Layouts(0).Values4(p1).VarNo
                         If p2 >= RowVar1 And p2 <= RowVar2 Then Return True
                     Next p1
                 End If
