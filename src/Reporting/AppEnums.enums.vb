@@ -202,6 +202,190 @@ Partial Module AppEnums
     End Structure
 
     ''' <summary>
+    ''' The value-label lists under the names the import, export and label forms use: the count
+    ''' of lists (Count, which is also the list SetLastLabelName last added), the lists (Lists) and
+    ''' the modified flag (WorksheetModified).
+    ''' </summary>
+    Partial Public Structure ExportOptions
+        Public Property ListCount As Integer
+            Get
+                Return Count
+            End Get
+            Set(value As Integer)
+                Count = value
+            End Set
+        End Property
+        Public Property ValueLabelCount As Integer
+            Get
+                Return Count
+            End Get
+            Set(value As Integer)
+                Count = value
+            End Set
+        End Property
+        Public Property VariableCount As Integer
+            Get
+                Return Count
+            End Get
+            Set(value As Integer)
+                Count = value
+            End Set
+        End Property
+        Public Property ValueLabelListIndex As Integer
+            Get
+                Return Count
+            End Get
+            Set(value As Integer)
+                Count = value
+            End Set
+        End Property
+        Public Property ValueLabelList As ValueLabelListType()
+            Get
+                Return Lists
+            End Get
+            Set(value As ValueLabelListType())
+                Lists = value
+            End Set
+        End Property
+        Public Property ValueLabels As ValueLabelListType()
+            Get
+                Return Lists
+            End Get
+            Set(value As ValueLabelListType())
+                Lists = value
+            End Set
+        End Property
+        Public Property Modified As Boolean
+            Get
+                Return WorksheetModified
+            End Get
+            Set(value As Boolean)
+                WorksheetModified = value
+            End Set
+        End Property
+    End Structure
+
+    Partial Public Structure GroupBySystemType
+        ''' <summary>The page count of a report printed by group-by values; each page title adds one.</summary>
+        Public PageNumber As Integer
+
+        ''' <summary>With group-by off, the procedure clears the groups: Reset.</summary>
+        Public Function DeleteFiltersAndHiddenRows(ByVal keepError As Boolean) As Boolean
+            Return Reset(keepError)
+        End Function
+    End Structure
+
+    ''' <summary>
+    ''' The cell type of a text (Secondary) data column: text up to MaxTextLength, shown with the
+    ''' value label of its variable when one is set, left aligned.
+    ''' </summary>
+    Friend NotInheritable Class FilterState : Inherits FarPoint.Win.Spread.CellType.TextCellType
+        Private ReadOnly _variable As Integer
+        Sub New(Optional ByVal variableIndex As Integer = 0)
+            MaxLength = Values.MaxTextLength
+            _variable = variableIndex
+        End Sub
+        Public Overrides Sub PaintCell(g As Graphics, r As Rectangle, appearance As FarPoint.Win.Spread.Appearance,
+                                       value As Object, isSelected As Boolean, isLocked As Boolean, zoomFactor As Single)
+            If value Is Nothing Then Exit Sub
+            ProcDataHelpers.ApplyFactorValue(_variable, value)
+            appearance.HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Left
+            MyBase.PaintCell(g, r, appearance, value, isSelected, isLocked, zoomFactor)
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' The cell type of a date (Tertiary) data column: a date is shown through FormatString,
+    ''' anything else as text, with the value label of its variable when one is set.
+    ''' </summary>
+    Friend NotInheritable Class TransformationStore : Inherits FarPoint.Win.Spread.CellType.GeneralCellType
+        Private ReadOnly _variable As Integer
+        Sub New(Optional ByVal formatSpec As String = "", Optional ByVal variableIndex As Integer = 0)
+            FormatString = formatSpec
+            _variable = variableIndex
+        End Sub
+        Public Overrides Function Format(ByVal value As Object) As String
+            If TypeOf value Is Date Then
+                If String.IsNullOrEmpty(FormatString) Then Return CDate(value).ToString()
+                Return CDate(value).ToString(FormatString)
+            End If
+            Return MyBase.Format(value)
+        End Function
+        Public Overrides Sub PaintCell(g As Graphics, r As Rectangle, appearance As FarPoint.Win.Spread.Appearance,
+                                       value As Object, isSelected As Boolean, isLocked As Boolean, zoomFactor As Single)
+            If value Is Nothing Then Exit Sub
+            If Not TypeOf value Is Date Then ProcDataHelpers.ApplyFactorValue(_variable, value)
+            MyBase.PaintCell(g, r, appearance, value, isSelected, isLocked, zoomFactor)
+        End Sub
+    End Class
+
+    ''' <summary>The editor of text data columns: text up to MaxTextLength.</summary>
+    Friend NotInheritable Class GroupByState : Inherits FarPoint.Win.Spread.CellType.TextCellType
+        Sub New()
+            MaxLength = Values.MaxTextLength
+        End Sub
+    End Class
+
+    ''' <summary>The editor of date data columns: text that reads as a date is stored as a Date.</summary>
+    Friend NotInheritable Class DataSource : Inherits FarPoint.Win.Spread.CellType.GeneralCellType
+        Public Overrides Function GetEditorValue() As Object
+            Dim val As Object = MyBase.GetEditorValue()
+            If TypeOf val Is String AndAlso IsDate(val) Then Return CDate(val)
+            Return val
+        End Function
+    End Class
+
+    ''' <summary>The default cell type of the window's sheets: plain text.</summary>
+    Friend NotInheritable Class LabelCellType : Inherits FarPoint.Win.Spread.CellType.TextCellType
+        Sub New()
+            MaxLength = Values.MaxTextLength
+        End Sub
+    End Class
+
+    ''' <summary>The cell type of the transform lines when they are not editable: read-only text.</summary>
+    Friend NotInheritable Class TransformOptions : Inherits FarPoint.Win.Spread.CellType.TextCellType
+        Sub New()
+            [ReadOnly] = True
+        End Sub
+    End Class
+
+    ''' <summary>The text cell of the data-entry tool's input column.</summary>
+    Friend NotInheritable Class DataEntryButtonCellType : Inherits FarPoint.Win.Spread.CellType.TextCellType
+    End Class
+
+    ''' <summary>The text cell along an edge of the preview sheet, across a row (Horizontal) or down a column.</summary>
+    Friend NotInheritable Class EdgeButtonCellType : Inherits FarPoint.Win.Spread.CellType.TextCellType
+        Friend ReadOnly Horizontal As Boolean
+        Sub New(ByVal horizontal As Boolean)
+            Me.Horizontal = horizontal
+        End Sub
+    End Class
+
+    ''' <summary>The row-label cell of the lookup sheet: its title, its row number and the last storage column.</summary>
+    Friend NotInheritable Class NumericCellType : Inherits FarPoint.Win.Spread.CellType.GeneralCellType
+        Friend ReadOnly Title As String
+        Friend ReadOnly RowNumber As Integer
+        Friend ReadOnly LastColumn As Integer
+        Sub New(ByVal title As String, ByVal rowNumber As Integer, ByVal lastColumn As Integer)
+            Me.Title = title
+            Me.RowNumber = rowNumber
+            Me.LastColumn = lastColumn
+        End Sub
+    End Class
+
+    ''' <summary>The drop-down of a data-entry field: the field's distinct values, typed as its data kind.</summary>
+    Friend NotInheritable Class ValueTypeComboCellType : Inherits FarPoint.Win.Spread.CellType.ComboBoxCellType
+        Private ReadOnly _kind As Values.DataKind
+        Sub New(ByVal kind As Values.DataKind)
+            _kind = kind
+            Editable = True
+        End Sub
+        Public Function GetValueType() As Values.DataKind
+            Return _kind
+        End Function
+    End Class
+
+    ''' <summary>
     ''' The working record of EquationParser for one statement: Suffix the text, Prefix the error
     ''' message (MinWidth non-zero on error), the tokens (Headers, Tags), the postfix output
     ''' (ColumnNames) over the operator stack (RowNames), the variables read (Positions, Row of

@@ -520,8 +520,8 @@ Namespace Reporting
                         End If
                     End If
 
-                    _pipelineStages(_depthLevel)._intervalMillis = CInt(_betaValue)
-                    _pipelineStages(_depthLevel)._offsetMinutes = CInt(_gammaValue)
+                    _pipelineStages(_depthLevel).Start = CInt(_betaValue)
+                    _pipelineStages(_depthLevel).[End] = CInt(_gammaValue)
 
                 ElseIf StringTable.ReadString(388185) = _localeCode Then
                     ReadFixedToken()

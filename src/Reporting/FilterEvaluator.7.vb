@@ -154,7 +154,7 @@ SkipReset:
                     End If
                 End If
 
-                EquationParser.EvaluateExpression(._groupByDefinition.Expressions(0), ._groupByDefinition.Filters(0), pValues)
+                EquationParser.EvaluateExpression(._groupByDefinition.Expressions(0), ._groupByDefinition.Layouts(0), pValues)
 
                 If SpecialFunctions.ToDouble2(._groupByDefinition.Expressions(0).Result) <> 0 Then
                     AppHost.Forms.GetActiveForm().Sheet.Rows(._groupByDefinition.Filters(0).CurrentRow - 1).ResetBackColor()
