@@ -386,6 +386,255 @@ Partial Module AppEnums
     End Class
 
     ''' <summary>
+    ''' The transformation (calculated column) table of the data window: the transformation rows
+    ''' (Rows, 1 to RowCount), the selected entries (Items, 1 to Total), the per-column dependency
+    ''' lists (Columns, 1 to ColumnCount), the order they run in (DisplayOrder) and the flags the
+    ''' recalculation, undo and menu code set and test.
+    ''' </summary>
+    Public Structure ColumnSelection
+        Public Rows() As ColumnGroupInfo
+        Public RowCount As Integer
+        Public Items() As ColumnGroupInfo
+        Public Total As Integer
+        Public Columns() As ColumnDependency
+        Public ColumnCount As Integer
+        Public DisplayOrder() As Integer
+        Public PositionMap() As Integer
+        Public IndexMap() As Integer
+        Public CurrentRow As Integer
+        Public IsSelectionActive As Boolean
+        Public RefreshPending, NeedsRefresh, ParsePending, DeferUpdate As Boolean
+        Public HasSelfReferences, IsCheckPending, HasVariableRows, HasCalcRows As Boolean
+        Public LockEntries, LockedEntryFound, IsReadOnly, IsOpen, IsFirst, IsLast, IsReady As Boolean
+        Public IsModified, UndoChanged, IsSelected, IsReloadRequired, HasPendingSelection As Boolean
+        Public HasActiveFilter, HasActiveSort As Boolean
+        Public AutoRecalc, NeedsRecalc, FlagRecalcEvent As Boolean
+        Public ExitConditionPending, ExitConditionFlag As Boolean
+        Public bDataRankOrTrans, LastColumnOccupied, TableFormat As Boolean
+
+        ''' <summary>The selected entries, 1 to Total.</summary>
+        Public ReadOnly Property NumItems As Integer
+            Get
+                Return Total
+            End Get
+        End Property
+        ''' <summary>A selection is in force.</summary>
+        Public ReadOnly Property Enabled As Boolean
+            Get
+                Return IsSelectionActive
+            End Get
+        End Property
+        Public ReadOnly Property IsActive As Boolean
+            Get
+                Return IsSelectionActive
+            End Get
+        End Property
+        Public ReadOnly Property HasSelection As Boolean
+            Get
+                Return IsSelectionActive
+            End Get
+        End Property
+        ''' <summary>Transformations are defined.</summary>
+        Public ReadOnly Property HasFormulas As Boolean
+            Get
+                Return HasCalcRows
+            End Get
+        End Property
+        ''' <summary>The transformations are recalculated when data change: AutoRecalc.</summary>
+        Public ReadOnly Property AutoReload As Boolean
+            Get
+                Return AutoRecalc
+            End Get
+        End Property
+    End Structure
+
+    ''' <summary>A data column and the variables (VarIndices, 1 to VarCount) its transformations read.</summary>
+    Public Structure ColumnDependency
+        Public ColumnNumber As Integer
+        Public ColumnKind As ColumnType
+        Public VarIndices() As Integer
+        Public VarCount As Integer
+        Public NeedsRecalc As Boolean
+    End Structure
+
+    ''' <summary>
+    ''' A transformation row under the names the transformation code reads it by: its target
+    ''' column is Index, its kind Alignment, and the columns it depends on are Children, 1 to
+    ''' Level.
+    ''' </summary>
+    Partial Public Structure ColumnGroupInfo
+        Public Property TargetColumn As Integer
+            Get
+                Return Index
+            End Get
+            Set(value As Integer)
+                Index = value
+            End Set
+        End Property
+        Public Property DependentOrColumnOrder As Integer
+            Get
+                Return Index
+            End Get
+            Set(value As Integer)
+                Index = value
+            End Set
+        End Property
+        Public Property ColumnNumber As Integer
+            Get
+                Return Index
+            End Get
+            Set(value As Integer)
+                Index = value
+            End Set
+        End Property
+        Public Property Transformation As Integer
+            Get
+                Return Index
+            End Get
+            Set(value As Integer)
+                Index = value
+            End Set
+        End Property
+        Public Property Type As ColumnType
+            Get
+                Return Alignment
+            End Get
+            Set(value As ColumnType)
+                Alignment = value
+            End Set
+        End Property
+        Public Property Kind As ColumnType
+            Get
+                Return Alignment
+            End Get
+            Set(value As ColumnType)
+                Alignment = value
+            End Set
+        End Property
+        Public Property Parent As Integer
+            Get
+                Return Level
+            End Get
+            Set(value As Integer)
+                Level = value
+            End Set
+        End Property
+        Public Property ColumnCount As Integer
+            Get
+                Return Level
+            End Get
+            Set(value As Integer)
+                Level = value
+            End Set
+        End Property
+        Public Property Order As Integer()
+            Get
+                Return Children
+            End Get
+            Set(value As Integer())
+                Children = value
+            End Set
+        End Property
+        Public Property Columns As Integer()
+            Get
+                Return Children
+            End Get
+            Set(value As Integer())
+                Children = value
+            End Set
+        End Property
+    End Structure
+
+    ''' <summary>The find-and-replace state of the data window: the texts, their histories, the match options and the last tab and search kind used.</summary>
+    Public Structure OutputProcessor
+        Public FindStr, Replace As String
+        Public SearchAr(), ReplaceAr() As String
+        Public SgSearchMultiMatchState, SgSearchWholeMatchState As Integer
+        Public OptionsNumber, LastSearchNumber As Integer
+        Public IsSelected, ChangingControlValue As Boolean
+    End Structure
+
+    ''' <summary>
+    ''' The choices of the create-contrast dialog that InsertBlock carries out: the contrast kind,
+    ''' the source columns (SelectedRows, 1 to LastRow) with their filled lengths (Indexes), their
+    ''' categories (Cells), the reference level (FirstRow, Subtitle), the result columns from
+    ''' ColumnCount, RowCount to a source, and the contrast coefficients (Measures).
+    ''' </summary>
+    Public Structure GroupSettings
+        Public Contrast As ZENDEZO.Enums._ContrastCode
+        Public Title, Subtitle As String
+        Public LastRow, FirstRow, RowCount, ColumnCount, GroupLevel As Integer
+        Public Margin, Padding, Offset, Depth, Limit, Priority As Integer
+        Public SelectedRows(), Indexes() As Integer
+        Public Cells(,) As Object
+        Public Measures(,) As Double
+        Public IsVisible, IsEnabled As Boolean
+    End Structure
+
+    ''' <summary>One entry of the function and table descriptors ResourceParser loads.</summary>
+    Public Structure TableInfo
+        Public Name, Label, Keyword, Code, Value, Title, Footer, DatasetName, strFunctionRange As String
+        Public ArgumentCount, EntryType, ReturnCode, nDimentions, VariableType As Integer
+        Public TableId, ColumnId, RowCount, ColumnCount As Integer
+        Public Precedence As Integer
+    End Structure
+
+    ''' <summary>
+    ''' The cells a procedure's run writes to the data sheet: between BeginUpdate and EndUpdate,
+    ''' RefreshCell widens the range to each written cell (1-based row and column).
+    ''' </summary>
+    Public Structure RangeBounds
+        Public Updating As Boolean
+        Public FirstRow, LastRow, FirstColumn, LastColumn As Integer
+
+        Public Sub BeginUpdate()
+            Updating = True
+            FirstRow = 0 : LastRow = 0 : FirstColumn = 0 : LastColumn = 0
+        End Sub
+
+        Public Sub EndUpdate()
+            Updating = False
+        End Sub
+
+        Public Sub RefreshCell(ByVal row As Integer, ByVal col As Integer)
+            If FirstRow = 0 OrElse row < FirstRow Then FirstRow = row
+            If row > LastRow Then LastRow = row
+            If FirstColumn = 0 OrElse col < FirstColumn Then FirstColumn = col
+            If col > LastColumn Then LastColumn = col
+        End Sub
+    End Structure
+
+    ''' <summary>One condition of a filter statement as FilterEvaluator splits it: its combine word, kind, and up to two operator and value clauses.</summary>
+    Public Structure ListFilter
+        Public Combine As CombineType
+        Public Kind As ConditionKind
+        Public ItemCount As Integer
+        Public Operators() As RangeOperator
+        Public Values5() As String
+    End Structure
+
+    ''' <summary>
+    ''' One field of a fixed-format export: its line (MarginLeft), variable (MarginTop), first
+    ''' character (MarginRight), format kind (PageWidth), width (MarginBottom), decimals
+    ''' (PageHeight) and its number format and output pattern (HeaderText, FooterText).
+    ''' </summary>
+    Public Structure PageMetrics
+        Public MarginLeft, MarginTop, MarginRight, MarginBottom, PageWidth, PageHeight As Integer
+        Public HeaderText, FooterText As String
+    End Structure
+
+    ''' <summary>One entry of the recent-files list: the file (Caption), its type (Prefix), whether it is an example (IsRequired), its import settings (Suffix) and whether they are kept (MaxWidth).</summary>
+    Public Structure FileEntry
+        Public Caption, Prefix, Suffix As String
+        Public IsRequired As Boolean
+        Public MaxWidth As Integer
+
+        Public Function Clone() As FileEntry
+            Return Me
+        End Function
+    End Structure
+
+    ''' <summary>
     ''' The working record of EquationParser for one statement: Suffix the text, Prefix the error
     ''' message (MinWidth non-zero on error), the tokens (Headers, Tags), the postfix output
     ''' (ColumnNames) over the operator stack (RowNames), the variables read (Positions, Row of
