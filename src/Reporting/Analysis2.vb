@@ -301,6 +301,8 @@ Namespace Reporting
             Quaternary = 4
             Quinary = 5
             Senary = 6
+            ''' <summary>The last tier the summary writes a line for.</summary>
+            Last = Senary
         End Enum
 
         Friend Structure AnalysisState

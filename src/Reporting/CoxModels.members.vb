@@ -147,7 +147,7 @@ Partial Module CoxModels
         Public NumModelXs As Integer
         Public SortMode As Integer
         Public Method As Integer
-        Public LastStepInModel() As Double
+        Public LastStepInModel() As Integer
         Public LogLikeFullModel As Double
         Public LogLike0 As Double
         Public PValue0 As Double

@@ -7,7 +7,7 @@ Partial Friend NotInheritable Class SummaryReport
         Dim title As String
         ' Refined and Complete only set titles for the first three tiers. Any other tier leaves
         ' title as Nothing, and the & on the next step then writes only _titleSuffix.
-        Select Case _summaryStats.SearchMethod
+        Select Case _summaryStats.Method
             Case Analysis2.Method.Basic
                 Select Case tier
                     Case Analysis2.Tier.Primary
