@@ -89,7 +89,7 @@ Namespace Reporting
                 ' A factor with fewer than two levels stops preparation with an error naming the
                 ' factor number.
                 If LevelsPerFactor(K) < 2 Then
-                    ErrorMessage = ErrorTexts(72) & Format(K, "")
+                    ErrorMessage = ErrorTexts(72) & Microsoft.VisualBasic.Strings.Format(K, "")
                     Exit Sub
                 Else
                     If NonZeroTotal > 0 Then

@@ -80,7 +80,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
                 ' Case 0 keeps one character of this string per factor.
                 Format = Left(StringTable.ReadString(1191722), Sample)
             Case 1, 2, 3, 4
-                Format = Strings.Format(Shape, "") & _messages(52)
+                Format = Microsoft.VisualBasic.Strings.Format(Shape, "") & _messages(52)
             Case Else
                 Format = CStr(PanelObjects(18).V(0))
         End Select

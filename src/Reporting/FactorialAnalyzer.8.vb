@@ -48,7 +48,7 @@ Namespace Reporting
                 For CharIndex2 = 1 To EffectCount
                     ' Effect letters continue after the group letters, so GroupIndex 2 starts at
                     ' "C". Each label must be non-empty, because Left throws on a negative length.
-                    _reportText = _reportText & Chr(GroupIndex + 64 + CharIndex2) & StringTable.ReadString(241810) & Left(Labels(CharIndex2), Len(Labels(CharIndex2)) - 1) & StringTable.ReadString(50523)
+                    _reportText = _reportText & Chr(GroupIndex + 64 + CharIndex2) & StringTable.ReadString(241810) & Strings.Left(Labels(CharIndex2), Len(Labels(CharIndex2)) - 1) & StringTable.ReadString(50523)
                 Next
                 AutoReportModule.WriteTextLine(_reportText, 0, CurrentCell, False, "", StringTable.ReadString(50523), 0)
             End If
