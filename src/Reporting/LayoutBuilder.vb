@@ -49,7 +49,7 @@ Module LayoutBuilder
 
                 'PROCEDURE
                 gb.Push(145, 220, True)
-                p4(122) = gb.BuildRow(StringTable.ReadString(583779), , 1601, 63, StringTable.ReadString(583812), 130, 400)
+                p4(122) = gb.BuildRow(StringTable.ReadString(583779), 0, 1601, 63, StringTable.ReadString(583812), 130, 400)
                 p4(81) = gb.BuildHeadingPanel(StringTable.ReadString(145225), 0, 0, 0)
 
                 p4(63) = gb.BuildSizedLine(_ButtonType.TextBoxVarsMultiLine_0, StringTable.ReadString(574177), StringTable.ReadString(574220), 5, 2, 320)
@@ -59,7 +59,7 @@ Module LayoutBuilder
                 p4(125) = gb.BuildSizedLine(_ButtonType.TextBoxVarsMultiLine_0, StringTable.ReadString(578964), StringTable.ReadString(579571), 10, 3, 320)
 
                 'OPTIONS
-                gb.Push(115, 110, , True)
+                gb.Push(115, 110, True)
 
                 p4(82) = gb.BuildHeadingPanel(StringTable.ReadString(584014), 0, 0, 0)
 
@@ -817,7 +817,7 @@ Module LayoutBuilder
 
                 gb.AddExtra(New Integer() {1, 2, 3, 5, 6, 7})
 
-                gb.Push(130, 110, , True)
+                gb.Push(130, 110, True)
                 p4(25) = gb.BuildHeadingPanel(StringTable.ReadString(593127), 0, 0, 0)
 
                 p4(20) = gb.BuildTextLine(_ButtonType.Combo_4, StringTable.ReadString(584109), StringTable.ReadString(6084), 1606, 69, 65, , 120)
