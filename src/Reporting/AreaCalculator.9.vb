@@ -17,8 +17,8 @@ Partial Friend NotInheritable Class AreaCalculator
         ' PrimaryCell.Lower, so each listed category gets a label line and a name line.
         For Offset = 1 To PrimaryCell.Severity
             If Offset <> PrimaryCell.Lower Then
-                AutoReportModule.WriteItem(StringTable.ReadString(1200949) & PrimaryCell.Model.Vars(PrimaryCell.Pages).VarName & StringTable.ReadString(566560) & PrimaryCell.Model.Cat(0).C(Offset), 0, ElementKind, False, "", StringTable.ReadString(50523), 3)
-                AutoReportModule.WriteItem(PrimaryCell.Names(Offset), 0, ElementKind, False, "", StringTable.ReadString(50523), 0)
+                AutoReportModule.WriteTextLine(StringTable.ReadString(1200949) & PrimaryCell.Model.Vars(PrimaryCell.Pages).VarName & StringTable.ReadString(566560) & PrimaryCell.Model.Cat(0).C(Offset), 0, ElementKind, False, "", StringTable.ReadString(50523), 3)
+                AutoReportModule.WriteTextLine(PrimaryCell.Names(Offset), 0, ElementKind, False, "", StringTable.ReadString(50523), 0)
             End If
         Next
 

@@ -463,6 +463,19 @@ Partial Module AutoReportModule
         Mode0 = 0
         Mode1 = 1
         Mode2 = 2
+        ' The page sizes the report writers read, on the three template settings in the order
+        ' the code first names them.
+        A4 = Mode0
+        Letter = Mode1
+        Legal = Mode2
+        PaperA4 = A4
+        PaperLetter = Letter
+        PaperLegal = Legal
+        ' The plot layouts read from the same setting: the landscape symbols are shared by the two
+        ' narrower pages and differ for the widest.
+        Compact = A4
+        Standard = Letter
+        Presentation = Legal
     End Enum
     ''' <summary>
     ''' Unspecified (0) is the value a new field of this type holds until one is set.
@@ -471,6 +484,8 @@ Partial Module AutoReportModule
         Unspecified = 0
         Portrait = 1
         Landscape = 2
+        ' Orientation taken from each procedure's own page setting; the first option, so 0.
+        PerSection = Unspecified
     End Enum
     Public Enum LineFit
         ''' <summary>

@@ -280,26 +280,26 @@ Partial Module AutoReportModule
 
         ' The precision stored in each CellFormat is cast to _Precision before formatting. The
         ' seventh field ends in "], ".
-        Dim fieldText As String = FormatValue(value1, CType(format1.Precision, _Precision), "") & ", "
+        Dim fieldText As String = FormatValue(value1, CType(format1.Value, _Precision), "") & ", "
 
         GlobalSettings.LastOutputForm.WriteNewLineColor(13, fieldText, format1.Color, format1.Bold)
 
-        fieldText = FormatValue(value2, CType(format2.Precision, _Precision), "") & ", "
+        fieldText = FormatValue(value2, CType(format2.Value, _Precision), "") & ", "
         GlobalSettings.LastOutputForm.WriteNewLineColor(13, fieldText, format2.Color, format2.Bold)
 
-        fieldText = FormatValue(value3, CType(format3.Precision, _Precision), "") & ", "
+        fieldText = FormatValue(value3, CType(format3.Value, _Precision), "") & ", "
         GlobalSettings.LastOutputForm.WriteNewLineColor(13, fieldText, format3.Color, format3.Bold)
 
-        fieldText = FormatValue(value4, CType(format4.Precision, _Precision), "") & ", "
+        fieldText = FormatValue(value4, CType(format4.Value, _Precision), "") & ", "
         GlobalSettings.LastOutputForm.WriteNewLineColor(13, fieldText, format4.Color, format4.Bold)
 
-        fieldText = FormatValue(value5, CType(format5.Precision, _Precision), "") & ", "
+        fieldText = FormatValue(value5, CType(format5.Value, _Precision), "") & ", "
         GlobalSettings.LastOutputForm.WriteNewLineColor(13, fieldText, format5.Color, format5.Bold)
 
-        fieldText = FormatValue(value6, CType(format6.Precision, _Precision), "") & ", "
+        fieldText = FormatValue(value6, CType(format6.Value, _Precision), "") & ", "
         GlobalSettings.LastOutputForm.WriteNewLineColor(13, fieldText, format6.Color, format6.Bold)
 
-        fieldText = FormatValue(value7, CType(format7.Precision, _Precision), "") & "], "
+        fieldText = FormatValue(value7, CType(format7.Value, _Precision), "") & "], "
         GlobalSettings.LastOutputForm.WriteNewLineColor(13, fieldText, format7.Color, format7.Bold)
     End Sub
 

@@ -105,7 +105,7 @@ Partial Module AutoReportModule
             End If
         Next
 
-        CreateReport(StringTable.ReadString(530899), BTable, Covariates, ColJust, Nothing, Results, MatrixPrintHelpers.Defaults.Center, AutoDecimalFormatSpec.None2, "", "", BlockKind.Default2, ZENDEZO.Enums._Precision.[Double], 3)
+        WriteTable3(StringTable.ReadString(530899), BTable, Covariates, ColJust, Nothing, Results, MatrixPrintHelpers.Defaults.Center, AutoDecimalFormatSpec.None2, "", "", BlockKind.Default2, ZENDEZO.Enums._Precision.[Double], 3)
 
 
         'Table data
@@ -135,7 +135,7 @@ Partial Module AutoReportModule
         'Column Headers (top)
         ColHeaders = New String() {"", StringTable.ReadString(531881), StringTable.ReadString(532197), StringTable.ReadString(532226)}
 
-        CreateReport(StringTable.ReadString(532285), BTable, Covariates, Nothing, Nothing, ColLabels, 3, ColHeaders, 0, Results, MatrixPrintHelpers.Defaults.Center, AutoDecimalFormatSpec.None2, "", "", BlockKind.Default2, ZENDEZO.Enums._Precision.[Double], 1, 0.25F, 0.5F, "")
+        WriteTable3(StringTable.ReadString(532285), BTable, Covariates, Nothing, Nothing, ColLabels, 3, ColHeaders, 0, Results, MatrixPrintHelpers.Defaults.Center, AutoDecimalFormatSpec.None2, "", "", BlockKind.Default2, ZENDEZO.Enums._Precision.[Double], 1, 0.25F, 0.5F, "")
 
 
         'Table data

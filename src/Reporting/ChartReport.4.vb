@@ -107,7 +107,7 @@ Partial Friend NotInheritable Class ChartReport
         If HasSecondaryData <> 0 Then
             AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1145708), 0, ChartSettingsState)
             AutoReportModule.SetTableSubTitleIndexed(StringTable.ReadString(955085), 0, ChartSettingsState)
-            AutoReportModule.WriteParagraph(XLabel, 0, ChartSettingsState, False, "", StringTable.ReadString(50523), 0)
+            AutoReportModule.WriteTextLine(XLabel, 0, ChartSettingsState, False, "", StringTable.ReadString(50523), 0)
             AutoReportModule.ApplyKeepTogetherLayout(ChartSettingsState, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Final, ZENDEZO.Enums._Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
         End If
 

@@ -22,7 +22,7 @@ Partial Module ColorPalette
       AutoReportModule.SetReportTitle(PrintedData(0), 0, Out)
       For J = 1 To NumRowsPrinted
         ' Blank or all-space lines are skipped and add no entry.
-        If Len(Trim(PrintedData(J))) > 0 Then AutoReportModule.StringEntry(PrintedData(J), 0, Out, False, "", StringTable.ReadString(50523), 3)
+        If Len(Trim(PrintedData(J))) > 0 Then AutoReportModule.WriteTextLine(PrintedData(J), 0, Out, False, "", StringTable.ReadString(50523), 3)
       Next J
       ' A match on the title takes precedence over Multiple when choosing the block kind.
       If PrintedData(0) = StringTable.ReadString(201753) Then
@@ -53,7 +53,7 @@ Partial Module ColorPalette
       AutoReportModule.SetReportTitle(InLine, 0, Out)
       For J = 1 To NumColsPrinted
         If Len(Trim(PrintedData(J))) > 0 Then
-          AutoReportModule.StringEntry(PrintedData(J), 0, Out, False, "", StringTable.ReadString(50523), 0)
+          AutoReportModule.WriteTextLine(PrintedData(J), 0, Out, False, "", StringTable.ReadString(50523), 0)
           ' A row is appended after each entry only when there is more than one entry.
           If NumColsPrinted > 1 Then AutoReportModule.AppendRow(Out)
         End If

@@ -161,7 +161,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
         ' The final table covers all rows computed, with the chosen row as the current one.
         Strand = Tick
         Tick = Total
-        Call AutoReportModule.ApplyHeaderItems(_messages(48) & StringTable.ReadString(50523) & Codes(Total), 0, ElementKind, 2, True, True, "", StringTable.ReadString(50523), 0)
+        Call AutoReportModule.WriteCell(_messages(48) & StringTable.ReadString(50523) & Codes(Total), 0, ElementKind, 2, True, True, "", StringTable.ReadString(50523), 0)
 
         Locations(Total) = Total
         Call WriteGroupRow()

@@ -27,8 +27,8 @@ Namespace Reporting
                         AutoReportModule.AppendRow(HeKindSetting)
                     End If
                     levelLabel = LabelList(_itemIndex)
-                    AutoReportModule.AddCell(StringTable.ReadString(1195222) & PrimaryCurve.Model.VLab(PrimaryCurve.Pages) & StringTable.ReadString(1195267) & PrimaryCurve.Model.VLab(PrimaryCurve.Pages) & StringTable.ReadString(566560) & levelLabel, 0, HeKindSetting, False, "", StringTable.ReadString(50523), 3)
-                    AutoReportModule.AddCell(labels(_itemIndex), 0, HeKindSetting, False, "", StringTable.ReadString(393449), 0)
+                    AutoReportModule.WriteTextLine(StringTable.ReadString(1195222) & PrimaryCurve.Model.VLab(PrimaryCurve.Pages) & StringTable.ReadString(1195267) & PrimaryCurve.Model.VLab(PrimaryCurve.Pages) & StringTable.ReadString(566560) & levelLabel, 0, HeKindSetting, False, "", StringTable.ReadString(50523), 3)
+                    AutoReportModule.WriteTextLine(labels(_itemIndex), 0, HeKindSetting, False, "", StringTable.ReadString(393449), 0)
                     printed = True
                 End If
             Next
@@ -58,8 +58,8 @@ Namespace Reporting
                         AutoReportModule.AppendRow(HeKindSetting)
                     End If
                     levelLabel = LabelList(_itemIndex)
-                    AutoReportModule.AddCell(StringTable.ReadString(1195222) & PrimaryCurve.Model.VLab(PrimaryCurve.Pages) & StringTable.ReadString(1195267) & PrimaryCurve.Model.VLab(PrimaryCurve.Pages) & StringTable.ReadString(566560) & levelLabel, 0, HeKindSetting, False, "", StringTable.ReadString(50523), 3)
-                    AutoReportModule.AddCell(PrimaryCurve.Names(_itemIndex), 0, HeKindSetting, False, "", StringTable.ReadString(50523), 0)
+                    AutoReportModule.WriteTextLine(StringTable.ReadString(1195222) & PrimaryCurve.Model.VLab(PrimaryCurve.Pages) & StringTable.ReadString(1195267) & PrimaryCurve.Model.VLab(PrimaryCurve.Pages) & StringTable.ReadString(566560) & levelLabel, 0, HeKindSetting, False, "", StringTable.ReadString(50523), 3)
+                    AutoReportModule.WriteTextLine(PrimaryCurve.Names(_itemIndex), 0, HeKindSetting, False, "", StringTable.ReadString(50523), 0)
                     printed = True
                 End If
             Next

@@ -96,7 +96,7 @@ Namespace Reporting
                             ' the same surrounding texts as the single heading.
                             If _headerWritten2 = 0 And _analysis.Decimals > 1 Then
                                 _headerWritten2 = 1
-                                AutoReportModule.WriteSubtitle(StringTable.ReadString(424612) & _analysis.Aliases(_rowIndex) & StringTable.ReadString(279562), 0, _writerState, 1, True, True, "", StringTable.ReadString(50523), 0)
+                                AutoReportModule.WriteCell(StringTable.ReadString(424612) & _analysis.Aliases(_rowIndex) & StringTable.ReadString(279562), 0, _writerState, 1, True, True, "", StringTable.ReadString(50523), 0)
                             End If
 
                             _rowValues(1) = .Description

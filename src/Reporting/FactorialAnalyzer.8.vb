@@ -19,7 +19,7 @@ Namespace Reporting
             _reportText = ""
 
             If EffectCount > 0 Then
-                AutoReportModule.WriteSubheading(PageTitles(8), 0, CurrentCell, ListCount + 1, True, True, "", StringTable.ReadString(50523), 0)
+                AutoReportModule.WriteCell(PageTitles(8), 0, CurrentCell, ListCount + 1, True, True, "", StringTable.ReadString(50523), 0)
                 AutoReportModule.WriteSectionList(1, 8, FirstSectionFlags, _sectionLists)
 
                 _reportText = StringTable.ReadString(1055623)
@@ -32,7 +32,7 @@ Namespace Reporting
                 AutoReportModule.WriteTextLine(_reportText, 0, CurrentCell, False, "", StringTable.ReadString(241810), 2)
                 _reportText = ""
 
-                AutoReportModule.WriteSubheading(PageTitles(9), 0, CurrentCell, 1, True, True, "", StringTable.ReadString(50523), 0)
+                AutoReportModule.WriteCell(PageTitles(9), 0, CurrentCell, 1, True, True, "", StringTable.ReadString(50523), 0)
                 AutoReportModule.WriteSectionList(1, 9, FirstSectionFlags, _sectionLists)
 
                 _reportText = StringTable.ReadString(1055632)
@@ -54,7 +54,7 @@ Namespace Reporting
             End If
 
             If DisplayMode > 0 Then
-                AutoReportModule.WriteSubheading(StringTable.ReadString(1055866), 0, CurrentCell, 1, True, True, "", StringTable.ReadString(50523), 0)
+                AutoReportModule.WriteCell(StringTable.ReadString(1055866), 0, CurrentCell, 1, True, True, "", StringTable.ReadString(50523), 0)
                 If MinRows > 0 Then
                     ' Indexes are 1-based, so slot 0 stays unused.
                     ReDim Footers(MinRows)

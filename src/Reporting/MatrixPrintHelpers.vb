@@ -2234,6 +2234,9 @@ Partial Module MatrixPrintHelpers
         Left = 0
         Center = 1
         Right = 2
+        ' Passed by report writers as a default justification; nothing assigns them a number.
+        Alternative = 3
+        Standard = 4
     End Enum
 
 

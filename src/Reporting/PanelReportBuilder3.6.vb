@@ -222,14 +222,14 @@ Namespace Reporting
                         If _panelSettings.Mode = OutputModes.CalcMode.Single2 Then
                             col = col + 1
                             headings(1, col) = StringTable.ReadString(826591)
-                            decimalSpecs(col) = AutoReportModule.AutoDecimalFormatSpec.NoDecimals
+                            decimalSpecs(col) = AutoReportModule.AutoDecimalFormatSpec.Format0
                             alignments(col) = MatrixPrintHelpers.Defaults.Center
                             cells(_currentIndex, col) = _panelSettings.Panels(_currentIndex).Total
                         End If
                         col = col + 1
                         headings(1, col) = StringTable.ReadString(760656)
                         alignments(col) = MatrixPrintHelpers.Defaults.Center
-                        decimalSpecs(col) = AutoReportModule.AutoDecimalFormatSpec.NoDecimals
+                        decimalSpecs(col) = AutoReportModule.AutoDecimalFormatSpec.Format0
                         cells(_currentIndex, col) = _panelSettings.Panels(_currentIndex).Size
                         If _panelSettings.PanelCount > 1 Then
                             col = col + 1

@@ -245,7 +245,7 @@ Namespace Reporting
 						AutoReportModule.CreateReport(tableTitle, summaryTitles, summaryData, summaryAlignments, Nothing, subheadings, 0, Nothing, 0, _heading, MatrixPrintHelpers.Defaults.Center, CType(_sampleSize, AutoReportModule.AutoDecimalFormatSpec), "", "", AutoReportModule.BlockKind.Summary, ZENDEZO.Enums._Precision.Single, 1.0F, 0.25F, 0.5F, StringTable.ReadString(808456))
 					End If
 					' Each panel's detail table is issued after that panel's summary.
-					AutoReportModule.CreateReport(tableTitle, columnTitles, detailData, columnAlignments, columnFormats, Nothing, 0, Nothing, 0, _heading, MatrixPrintHelpers.Defaults.Center, AutoReportModule.AutoDecimalFormatSpec.None, "", "", AutoReportModule.BlockKind.DetailTable, ZENDEZO.Enums._Precision.Single, 1.0F, 0.25F, 0.5F, StringTable.ReadString(1315870))
+					AutoReportModule.CreateReport(tableTitle, columnTitles, detailData, columnAlignments, columnFormats, Nothing, 0, Nothing, 0, _heading, MatrixPrintHelpers.Defaults.Center, AutoReportModule.AutoDecimalFormatSpec.None2, "", "", AutoReportModule.BlockKind.DetailTable, ZENDEZO.Enums._Precision.Single, 1.0F, 0.25F, 0.5F, StringTable.ReadString(1315870))
 				Next
 
 			End If

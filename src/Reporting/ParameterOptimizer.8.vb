@@ -122,7 +122,7 @@ Namespace Reporting
 			Next
 			AutoReportModule.ApplyKeepTogetherLayout(_reportWriter, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double, 1.0!, 0.25!, 0.5!, 1, 0.5!, 0.5!, 0.5!, 0.5!, 0.25!, 0.25!, 0.25!, 0.5!, 0.5!)
 			AutoReportModule.SetReportTitleOnly(StringTable.ReadString(955085), 0, _reportWriter)
-			AutoReportModule.WriteModelEquation(_plotParams.Mdl, 0, _reportWriter, False, "", StringTable.ReadString(244237), 0)
+			AutoReportModule.WriteTextLine(_plotParams.Mdl, 0, _reportWriter, False, "", StringTable.ReadString(244237), 0)
 			AutoReportModule.ApplyKeepTogetherLayout(_reportWriter, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double, 1.0!, 0.25!, 0.5!, 1, 0.5!, 0.5!, 0.5!, 0.5!, 0.25!, 0.25!, 0.25!, 0.5!, 0.5!)
 			' The analysis of variance table is written only when residual degrees of freedom are
 			' positive. Otherwise its mean square would divide by zero or a negative count.

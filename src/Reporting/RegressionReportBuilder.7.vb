@@ -159,7 +159,7 @@ Namespace Reporting
 
             If _panelObjects(242).V(0) <> 0 Then
                 AutoReportModule.SetReportTitleOnly(StringTable.ReadString(656202), 0, _reportTable)
-                AutoReportModule.WriteTextBlock(_betaSummaryText, 0, _reportTable, False, "", StringTable.ReadString(50523), 0)
+                AutoReportModule.WriteTextLine(_betaSummaryText, 0, _reportTable, False, "", StringTable.ReadString(50523), 0)
                 ' The text is cleared once written so a later call starts empty.
                 _betaSummaryText = ""
                 AutoReportModule.ApplyKeepTogetherLayout(_reportTable, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)

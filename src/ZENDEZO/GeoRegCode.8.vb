@@ -71,7 +71,7 @@ Partial Public NotInheritable Class GeoRegCode
             ' A label longer than SkipChars goes on its own spanning line. The values then follow
             ' on the next line under an empty label cell.
             If Len(ReportCells(1)) > summary.SkipChars Then
-                Reporting.AutoReportModule.WriteSpanningText(ReportCells(1), 0, ReportBuffer, 2, False, False, "", Reporting.StringTable.ReadString(50523), 0)
+                Reporting.AutoReportModule.WriteCell(ReportCells(1), 0, ReportBuffer, 2, False, False, "", Reporting.StringTable.ReadString(50523), 0)
                 Reporting.AutoReportModule.AppendValues("", 0, ReportCells(2), ReportStyle, ReportCells(3), ReportStyle, ReportCells(4), ReportStyle, ReportCells(5), ReportStyle, ReportBuffer, "", 0)
             Else
                 Reporting.AutoReportModule.AppendValues(ReportCells(1), 0, ReportCells(2), ReportStyle, ReportCells(3), ReportStyle, ReportCells(4), ReportStyle, ReportCells(5), ReportStyle, ReportBuffer, "", 0)
@@ -131,7 +131,7 @@ Partial Public NotInheritable Class GeoRegCode
                 End If
             End If
             If Len(ReportCells(1)) > summary.SkipChars Then
-                Reporting.AutoReportModule.WriteSpanningText(ReportCells(1), 0, ReportBuffer, 2, False, False, "", Reporting.StringTable.ReadString(50523), 0)
+                Reporting.AutoReportModule.WriteCell(ReportCells(1), 0, ReportBuffer, 2, False, False, "", Reporting.StringTable.ReadString(50523), 0)
                 Reporting.AutoReportModule.AppendValues("", 0, ReportCells(2), 0, ReportCells(3), ReportStyle, ReportCells(4), ReportStyle, ReportCells(5), ReportStyle, ReportCells(6), ReportStyle, ReportBuffer, "", 0)
             Else
                 Reporting.AutoReportModule.AppendValues(ReportCells(1), 0, ReportCells(2), ReportStyle, ReportCells(3), ReportStyle, ReportCells(4), ReportStyle, ReportCells(5), ReportStyle, ReportCells(6), ReportStyle, ReportBuffer, "", 0)

@@ -97,7 +97,7 @@ Partial Public NotInheritable Class ZIPcode
         AutoReportModule.Invoke("", 0, StringTable.ReadString(204492), 0, StringTable.ReadString(971145), 0, "  " & d.CcStr & StringTable.ReadString(991125), 0, ReportBuffer)
         AutoReportModule.Invoke("", 0, StringTable.ReadString(847827), 0, StringTable.ReadString(850397), 0, StringTable.ReadString(1113997), 0, ReportBuffer)
         AutoReportModule.Invoke(StringTable.ReadString(822346), 0, StringTable.ReadString(924458), 0, StringTable.ReadString(980351), 0, StringTable.ReadString(85551), 0, StringTable.ReadString(85614), 0, ReportBuffer)
-        AutoReportModule.ApplyHeaderItems(StringTable.ReadString(769496), 0, ReportBuffer, d.Mdl(0).NumXs + 2, False, True, "", StringTable.ReadString(50523), 0)
+        AutoReportModule.WriteCell(StringTable.ReadString(769496), 0, ReportBuffer, d.Mdl(0).NumXs + 2, False, True, "", StringTable.ReadString(50523), 0)
       End If
 
       '/* Otherwise Actual Report */
@@ -112,7 +112,7 @@ Partial Public NotInheritable Class ZIPcode
         If KK = 0 Then
           ' The count covers the rows still to come plus two. For example, NumActiveXs = 8 and J =
           ' 5 gives 6.
-          AutoReportModule.ApplyHeaderItems(StringTable.ReadString(1413471), 0, ReportBuffer, e.NumActiveXs - J + 3, True, True, "", StringTable.ReadString(50523), 0)
+          AutoReportModule.WriteCell(StringTable.ReadString(1413471), 0, ReportBuffer, e.NumActiveXs - J + 3, True, True, "", StringTable.ReadString(50523), 0)
           KK = 1
         End If
         RowBuffer(1) = d.Mdl(1).df(J - d.Mdl(0).NumXs).Label
@@ -160,7 +160,7 @@ Partial Public NotInheritable Class ZIPcode
         ' A label longer than SkipChars gets its own header line, and its values go on the next
         ' row.
         If Len(RowBuffer(1)) > d.SkipChars Then
-          AutoReportModule.ApplyHeaderItems(RowBuffer(1), 0, ReportBuffer, 2, False, False, "", StringTable.ReadString(50523), 0)
+          AutoReportModule.WriteCell(RowBuffer(1), 0, ReportBuffer, 2, False, False, "", StringTable.ReadString(50523), 0)
           AutoReportModule.AppendValues("", 0, RowBuffer(2), TableFlags, RowBuffer(3), TableFlags, RowBuffer(4), TableFlags, RowBuffer(5), TableFlags, ReportBuffer, "", 0)
         Else
           AutoReportModule.AppendValues(RowBuffer(1), 0, RowBuffer(2), TableFlags, RowBuffer(3), TableFlags, RowBuffer(4), TableFlags, RowBuffer(5), TableFlags, ReportBuffer, "", 0)
