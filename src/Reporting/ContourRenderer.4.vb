@@ -320,7 +320,7 @@ Partial Module ContourRenderer
 
                                         plot.GradientLegend.Label.Text = plot.GradientLegend.GradientLabels(labelIndex)
                                         ' Labels left of the bar are aligned Far, otherwise Near.
-                                        If (plot.GradientLegend.LabelLocation = GradientLegendLocationType.Left) Then
+                                        If (plot.GradientLegend.LabelLocation = ZENDEZO.Enums._GradientLabelLocation.Left) Then
 
                                             plot.GradientLegend.Label.HortAlign(0) = StringAlignment.Far
 

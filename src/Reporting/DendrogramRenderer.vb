@@ -2108,7 +2108,7 @@ Friend Module DendrogramRenderer
                                 .TitleWidth = Width
                                 .WidthText = TWidth
                                 Select Case PtGroup.Shape.Value
-                                    Case _SymbolType.X
+                                    Case ZENDEZO.Enums._SymbolShapes.Text
                                         .WidthSymbol = PlotRenderer3.MeasureSymbolHeight(PtGroup, G)
                                     Case Else
                                         .WidthSymbol = CSng(PtGroup.Radius * 2.8 + PtGroup.BorderWidth)
