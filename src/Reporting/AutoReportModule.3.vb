@@ -242,7 +242,7 @@ Partial Module AutoReportModule
                 End If
                 spacerWritten = 1
                 Dim titleWidth As Double
-                titleWidth = ComputeTitleTabs(titleLines, 0.5F, Nothing, MatrixPrintHelpers.Defaults.Left, False, ruler)
+                titleWidth = ComputeRulerWidth(titleLines, 0.5F, Nothing, MatrixPrintHelpers.Defaults.Left, False, ruler)
                 AppendWrappedTableRows(titleLines, lineCount, titleLines, lineStyles, ruler, lineKinds, 0, False, FontStyle.Regular)
                 ApplyTabsToParagraph(ruler, he)
                 ' Style is set for every line, so bold never carries over to the next one.
