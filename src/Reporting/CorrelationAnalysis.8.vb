@@ -3,7 +3,8 @@ Partial Friend NotInheritable Class CorrelationAnalysis
 
 	Private Sub WriteCorrelationMatrix(ByVal matrixKind As Integer, ByRef corrMat As RegressionUtilities.CorrMatType)
 
-        Dim idx%, tableKinds%(), numTables%, source As MatrixPrintHelpers.MatrixSource, row%, col%
+        Dim idx%, tableKinds%(), numTables%
+        Dim source As MatrixPrintHelpers.MatrixSource, row%, col%
         Dim corrCol%, corrRow%
 
         numTables = 1

@@ -44,7 +44,7 @@ Namespace Reporting
                 AutoReportModule.AppendValues(Index, _linReg.DoubleFlag, Results(1), _linReg.DoubleFlag, Index + 8, _linReg.DoubleFlag, Results(2), _linReg.DoubleFlag, Index + 16, _linReg.DoubleFlag, Results(3), _linReg.DoubleFlag, _reportState, "", 0)
             Next
             If _linReg.Notes = 1 Then
-                RegressionReport3.WriteHelpText(15, _reportState)
+                RegressionReport3.ShowErrorDetails(15, _reportState)
             End If
             ' Columns 2, 4 and 6 are the formatted value columns, one for each group of steps.
             AutoReportModule.SetColumnJustifications(New Integer() {2, 4, 6}, MatrixPrintHelpers.Defaults.Center, _reportState)
@@ -84,7 +84,7 @@ Namespace Reporting
             End If
             AutoReportModule.AppendValues(StringTable.ReadString(1160776), 0, ListSamples.FormatNumberValue(_linReg.DurbinWatsonTest.NegProb, _linReg.FormatProbability), _linReg.DoubleFlag, Conclusion, 0, _reportState, "", 0)
             If _linReg.Notes = 1 Then
-                RegressionReport3.WriteHelpText(16, _reportState)
+                RegressionReport3.ShowErrorDetails(16, _reportState)
             End If
             AutoReportModule.SetColumnJustificationAt(3, MatrixPrintHelpers.Defaults.Left, _reportState)
             AutoReportModule.ApplyKeepTogetherLayout(_reportState, MatrixPrintHelpers.Defaults.Center, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double, 1, 0.25, 0.5, 1, 0.5, 0.5, 0.5, 0.5, 0.25, 0.25, 0.25, 0.5, 0.5)

@@ -67,10 +67,10 @@ Namespace Reporting
             ' Help entry 18 is always written. Entry 17 is added after it only when Notes equals
             ' 1.
             Dim J As Integer = 18
-            Call RegressionReport3.WriteHelpText(J, _reportState)
+            Call RegressionReport3.ShowErrorDetails(J, _reportState)
             If _linReg.Notes = 1 Then
                 J = 17
-                Call RegressionReport3.WriteHelpText(J, _reportState)
+                Call RegressionReport3.ShowErrorDetails(J, _reportState)
             End If
 
             Call AutoReportModule.ApplyKeepTogetherLayout(_reportState, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double, 1, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)

@@ -88,7 +88,7 @@ Partial Friend NotInheritable Class RegressionReport7
 
 		    ' Help text is written only when Notes is exactly 1.
 		    If _linReg.Notes = 1 Then
-			    Call RegressionReport3.WriteHelpText(19, _reportState) 'NR
+			    Call RegressionReport3.ShowErrorDetails(19, _reportState) 'NR
 		    End If
 
 		    ' Specify prediction limit 

@@ -95,7 +95,7 @@ Partial Friend NotInheritable Class RegressionReport7
 		_clLabel = ""
 		If _linReg.Notes = 1 Then
 			AutoReportModule.AddFooterText("", 0, _reportState, 0)
-			RegressionReport3.WriteHelpText(21, _reportState)
+			RegressionReport3.ShowErrorDetails(21, _reportState)
 		End If
 
 		' Column spacings 2 and 3 are scaled by 0.5 before the block layout below is applied.

@@ -105,7 +105,7 @@ Partial Friend NotInheritable Class RegressionReport7
 
         ' Help text is added only when Notes is exactly 1.
         If _linReg.Notes = 1 Then
-            Call RegressionReport3.WriteHelpText(20, _reportState)
+            Call RegressionReport3.ShowErrorDetails(20, _reportState)
         End If
 
         Call AutoReportModule.ApplyKeepTogetherLayout(_reportState, MatrixPrintHelpers.Defaults.Center, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double,

@@ -597,15 +597,15 @@ Partial Friend NotInheritable Class RegressionReport7
                 Case 1, 2, 3, 4, 5, 6, 7, 8, 9, 10, 11, 12
                     '             RESIDUALS OUTPUT AVAILABLE FOR SPECIFIED CASES
                     '
-                    Call RegressionReport3.WriteHelpText(_displayMode, _reportState)
+                    Call RegressionReport3.ShowErrorDetails(_displayMode, _reportState)
                 Case 13
                     '               PREDICTED VALUES AVAILABLE FOR SPECIFIED CASES
                     '
-                    Call RegressionReport3.WriteHelpText(1, _reportState)
+                    Call RegressionReport3.ShowErrorDetails(1, _reportState)
                 Case 14
                     '               PREDICTED VALUES AVAILABLE FOR SPECIFIED CASES
                     '
-                    Call RegressionReport3.WriteHelpText(2, _reportState)
+                    Call RegressionReport3.ShowErrorDetails(2, _reportState)
             End Select
         End If
 

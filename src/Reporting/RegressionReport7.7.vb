@@ -22,7 +22,7 @@ Namespace Reporting
 
             ' Notes are written only when Notes is exactly 1.
             If _linReg.Notes = 1 Then
-                Call RegressionReport3.WriteHelpText(13, _reportState)
+                Call RegressionReport3.ShowErrorDetails(13, _reportState)
             End If
 
             ' Layout is applied last so it covers every row above, including the optional notes.

@@ -97,7 +97,7 @@ Partial Friend NotInheritable Class RegressionReport7
 		End If
 		If _linReg.Notes = 1 Then
 			AutoReportModule.AddFooterText("", 0, _reportState, 0)
-			RegressionReport3.WriteHelpText(14, _reportState)
+			RegressionReport3.ShowErrorDetails(14, _reportState)
 		End If
 
 		' The layout runs last so that all rows and footers above fall inside one keep-together
