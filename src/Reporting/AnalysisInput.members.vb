@@ -24,7 +24,7 @@ Partial Structure AnalysisInput
     Public TotQuantInts As Double
     Public IXMax As Double
     Public SearchType As Integer
-    Public PXLT() As Double
+    Public PXLT() As Integer
     Public ErrorMessage As String
     Public LogLike As Double
     Public MaxTerms As Double

@@ -117,9 +117,9 @@ Partial Friend NotInheritable Class AreaCalculator
 						Case 7
 							'Residuals
 							_rowValues(3) = ListSamples.FormatNumberValue(.ResidP, UnitName)
-							_rowValues(4) = ListSamples.BuildBarGauge(Math.Abs(.ResidP), PrimaryCell.ResidPRange, 15)
+							_rowValues(4) = ListSamples.BuildBarGauge(Math.Abs(.ResidP), PrimaryCell.ResidPMinMax, 15)
 							_rowValues(5) = ListSamples.FormatNumberValue(.ResidD, UnitName)
-							_rowValues(6) = ListSamples.BuildBarGauge(Math.Abs(.ResidD), PrimaryCell.ResidDRange, 15)
+							_rowValues(6) = ListSamples.BuildBarGauge(Math.Abs(.ResidD), PrimaryCell.ResidDMinMax, 15)
 							' Takes the largest Hat over all categories. Weight starts at 0, so if
 							' no value is positive it shows 0.
 							Weight = 0
@@ -127,7 +127,7 @@ Partial Friend NotInheritable Class AreaCalculator
 								If .Hat(ColumnCount) > Weight Then Weight = .Hat(ColumnCount)
 							Next ColumnCount
 							_rowValues(7) = ListSamples.FormatNumberValue(Weight, UnitName)
-							_rowValues(8) = ListSamples.BuildBarGauge(Math.Abs(Weight), PrimaryCell.HatRange, 15)
+							_rowValues(8) = ListSamples.BuildBarGauge(Math.Abs(Weight), PrimaryCell.HatMinMax, 15)
 						Case 8
 							' Each coefficient takes a value slot and a gauge slot: 3/4, then 5/6,
 							' then 7/8.
@@ -136,31 +136,31 @@ Partial Friend NotInheritable Class AreaCalculator
 								SampleSize = SampleSize + 2
 								_rowValues(SampleSize) = ListSamples.FormatNumberValue(.DFBeta(Flags, ColumnCount), FooterText)
 								
-								_rowValues(SampleSize + 1) = ListSamples.BuildBarGauge(Math.Abs(.DFBeta(Flags, ColumnCount)), PrimaryCell.DFBetaRange(ColumnCount), 15)
+								_rowValues(SampleSize + 1) = ListSamples.BuildBarGauge(Math.Abs(.DFBeta(Flags, ColumnCount)), PrimaryCell.DFBetaMinMax(ColumnCount), 15)
 							Next ColumnCount
 						Case 9
 							' Without a known observed group these columns stay blank.
 							If .CI(0) > 0 Then
 								_rowValues(3) = ListSamples.FormatNumberValue(.Hat(Flags), UnitName)
-								_rowValues(4) = ListSamples.BuildBarGauge(Math.Abs(.Hat(Flags)), PrimaryCell.HatRange, 15)
+								_rowValues(4) = ListSamples.BuildBarGauge(Math.Abs(.Hat(Flags)), PrimaryCell.HatMinMax, 15)
 								
 								_rowValues(5) = ListSamples.FormatNumberValue(.DFC(Flags), UnitName)
-								_rowValues(6) = ListSamples.BuildBarGauge(Math.Abs(.DFC(Flags)), PrimaryCell.DFCRange, 15)
+								_rowValues(6) = ListSamples.BuildBarGauge(Math.Abs(.DFC(Flags)), PrimaryCell.DFCMinMax, 15)
 								
 								_rowValues(7) = ListSamples.FormatNumberValue(.DFCBar(Flags), UnitName)
-								_rowValues(8) = ListSamples.BuildBarGauge(Math.Abs(.DFCBar(Flags)), PrimaryCell.DFCBarRange, 15)
+								_rowValues(8) = ListSamples.BuildBarGauge(Math.Abs(.DFCBar(Flags)), PrimaryCell.DFCBarMinMax, 15)
 							End If
 						Case 10
 							If .CI(0) > 0 Then
 								_rowValues(3) = ListSamples.FormatNumberValue(.Hat(Flags), UnitName)
-								_rowValues(4) = ListSamples.BuildBarGauge(Math.Abs(.Hat(Flags)), PrimaryCell.HatRange, 15)
+								_rowValues(4) = ListSamples.BuildBarGauge(Math.Abs(.Hat(Flags)), PrimaryCell.HatMinMax, 15)
 								
 								_rowValues(5) = ListSamples.FormatNumberValue(.DFDev(Flags), UnitName)
-								_rowValues(6) = ListSamples.BuildBarGauge(Math.Abs(.DFDev(Flags)), PrimaryCell.DFDevRange, 15)
+								_rowValues(6) = ListSamples.BuildBarGauge(Math.Abs(.DFDev(Flags)), PrimaryCell.DFDevMinMax, 15)
 								
 								_rowValues(7) = ListSamples.FormatNumberValue(.DFChi2(Flags), UnitName)
 								
-								_rowValues(8) = ListSamples.BuildBarGauge(Math.Abs(.DFChi2(Flags)), PrimaryCell.DFChi2Range, 15)
+								_rowValues(8) = ListSamples.BuildBarGauge(Math.Abs(.DFChi2(Flags)), PrimaryCell.DFChi2MinMax, 15)
 							End If
 						End Select
 					End If

@@ -29,7 +29,7 @@ Partial Module CoxModels
         Public PseudoRSquared As Double
         Public ConEps As Double
         Public IError As Double
-        Public ActiveTerms() As Double
+        Public ActiveTerms() As Integer
         Public MaxTerms As Double
         Public HierarchyMode As Integer
         Public ReportCounts As Integer
@@ -81,22 +81,16 @@ Partial Module CoxModels
         Public ConfidenceType As Integer
         Public ConfLevelText As String
         Public CategoryCount As Integer
-        Public ResidPRange As Double
-        Public ResidDRange As Double
-        Public HatRange As Double
-        Public DFCRange As Double
-        Public DFCBarRange As Double
-        Public DFDevRange As Double
-        Public DFChi2Range As Double
         Public ResponseCategories As Double
-        Public ResidPMinMax As Double
-        Public ResidDMinMax As Double
-        Public HatMinMax As Double
-        Public DFBetaMinMax() As Double
-        Public DFCMinMax As Double
-        Public DFCBarMinMax As Double
-        Public DFDevMinMax As Double
-        Public DFChi2MinMax As Double
+        ''' <summary>Gauge limits of the diagnostics table, one per statistic (DFBetaMinMax per term).</summary>
+        Public ResidPMinMax As LogLinearModels.MinMaxType
+        Public ResidDMinMax As LogLinearModels.MinMaxType
+        Public HatMinMax As LogLinearModels.MinMaxType
+        Public DFBetaMinMax() As LogLinearModels.MinMaxType
+        Public DFCMinMax As LogLinearModels.MinMaxType
+        Public DFCBarMinMax As LogLinearModels.MinMaxType
+        Public DFDevMinMax As LogLinearModels.MinMaxType
+        Public DFChi2MinMax As LogLinearModels.MinMaxType
     End Structure
 
     Partial Structure AnalysisData
