@@ -288,7 +288,7 @@ Partial Friend NotInheritable Class CrosstabBuilder
                 BuildRowLabels()
 
                 MatPrintSettings.SetLabelRuler(MatPrintExtra)
-                MatrixPrintHelpers.PrintSection(MatPrintSettings, MatPrintExtra, OutputGrid, HeaderInfo)   'section_print_b
+                MatrixPrintHelpers.PrintMatrix(MatPrintSettings, MatPrintExtra, OutputGrid, HeaderInfo)   'section_print_b
             End If
 
             ' Polled once per dependent variable, including those that are not printed.
@@ -336,7 +336,7 @@ Partial Friend NotInheritable Class CrosstabBuilder
 
         BuildRowLabels()
         MatPrintSettings.SetLabelRuler(MatPrintExtra)
-        MatrixPrintHelpers.PrintSection(MatPrintSettings, MatPrintExtra, OutputGrid, HeaderInfo)   'section_print_b
+        MatrixPrintHelpers.PrintMatrix(MatPrintSettings, MatPrintExtra, OutputGrid, HeaderInfo)   'section_print_b
 
     End Sub
 
@@ -382,7 +382,7 @@ Partial Friend NotInheritable Class CrosstabBuilder
                     MatPrintExtra.NumRowLabels = 0
 
                     MatPrintSettings.SetLabelRuler(MatPrintExtra)
-                    MatrixPrintHelpers.PrintSection(MatPrintSettings, MatPrintExtra, OutputGrid, HeaderInfo) 'section_print_b
+                    MatrixPrintHelpers.PrintMatrix(MatPrintSettings, MatPrintExtra, OutputGrid, HeaderInfo) 'section_print_b
                 End If
 
                 If (Math.Abs(CalcContext.ColumnFlags(ClassIndex)) >= 2) Then

@@ -1831,7 +1831,7 @@ Namespace Reporting
 
                 For G = 1 To Ngu
 
-                    Call MatrixPrintHelpers.TripleProductSkipZero(nr, NumXs, Zr50_XBase, M.RandomGroups(j).GD(G).X, XVi(j, G).Data)
+                    Call MatrixPrintHelpers.TripleProductSkipZero(nr, NumXs, Zr50_XBase, M.RandomGroups(j).GD(G).Data, XVi(j, G).Data)
 
                 Next G
 
