@@ -29,7 +29,7 @@ Module CellRangeBuilder
                     ReDim Preserve crlRanges(iNumRanges)
                     crlRanges(iNumRanges) = New CellRange(iRow - 1, aiCols(aiOrder(iIdx)) - 1, 1, 1)
                 Else
-                    crlRanges(iNumRanges).ColumnCount = crlRanges(iNumRanges).ColumnCount + 1
+                    crlRanges(iNumRanges) = New CellRange(crlRanges(iNumRanges).Row, crlRanges(iNumRanges).Column, crlRanges(iNumRanges).RowCount, crlRanges(iNumRanges).ColumnCount + 1)
                 End If
             Next iIdx
 		End If

@@ -97,7 +97,7 @@ Partial Friend NotInheritable Class CensorSummaryReport
 
 		CensorRegion.CLAlpha = SpecialFunctions.ToDouble2(PanelObjects(8).V(0))
 		' Shows confidence as a percent: a CLAlpha of 0.05 gives 95.
-		Description = Format(100 * (1 - CensorRegion.CLAlpha), StringTable.ReadString(921559))
+		Description = Strings.Format(100 * (1 - CensorRegion.CLAlpha), StringTable.ReadString(921559))
 
 		Phase = CInt(PanelObjects(19).V(0))
 		' A panel value of 1 maps to 0, and any other value maps to 2.

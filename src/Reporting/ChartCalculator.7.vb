@@ -33,7 +33,7 @@ Partial Friend NotInheritable Class ChartCalculator
 
         ReDim Names(Column)
         For Brightness = 1 To Column
-            Names(Brightness) = Trim(ProcDataHelpers.FormatValueLabel(SourceRange.LabelFormat, 0, 0, Values(Brightness).VarNo))
+            Names(Brightness) = Strings.Trim(ProcDataHelpers.FormatValueLabel(SourceRange.LabelFormat, 0, 0, Values(Brightness).VarNo))
             If MarginRight < Values(Brightness).VarNo Then MarginRight = Values(Brightness).VarNo
         Next
 

@@ -30,9 +30,9 @@ Partial Friend Module PanelLoader
                 names(1) = name
         End Select
         If count > 20 Then count = 20
-        IniFile.WriteValue(IniSection.KeyDirectory, StringTable.ReadString(1436252) & CStr(index), StringTable.ReadString(193410), CStr(count), True)
+        ImageFactory.WriteValue(ImageFactory.GridArea.User, StringTable.ReadString(1436252) & CStr(index), StringTable.ReadString(193410), CStr(count), True)
         For l As Integer = 1 To count
-            IniFile.WriteValue(IniSection.KeyDirectory, StringTable.ReadString(1436252) & CStr(index), StringTable.ReadString(265808) & CStr(l), names(l), True)
+            ImageFactory.WriteValue(ImageFactory.GridArea.User, StringTable.ReadString(1436252) & CStr(index), StringTable.ReadString(265808) & CStr(l), names(l), True)
         Next l
         ShowPanelButtons(count, names, index)
         Array.Clear(names, 0, names.Length)
