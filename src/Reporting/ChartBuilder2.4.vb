@@ -5,8 +5,8 @@ Partial Friend NotInheritable Class ChartBuilder2
         '-------------------------------------------------------------------
         '     SORT THE CHART ROWS
         '-------------------------------------------------------------------
-        SortRowStops(_parameters.RowStop, _parameters.CalcRows)
-        SortRowStops(_parameters.RowStop, _parameters.ChartRows)
+        ControlChartRules.SetRowRange(_parameters.RowStop, _parameters.CalcRows)
+        ControlChartRules.SetRowRange(_parameters.RowStop, _parameters.ChartRows)
         ' First and Last must cover both the calc rows and the chart rows. Both lists are sorted
         ' first so their ends can be read directly.
         _parameters.First = _parameters.CalcRows.First

@@ -7,8 +7,8 @@ Namespace Reporting
         ''' when the row span is too short or no observation has data.
         ''' </summary>
         Private Sub BuildChartData()
-            ApplyRowStop(_chartParams.RowStop, _chartParams.CalcRows)
-            ApplyRowStop(_chartParams.RowStop, _chartParams.ChartRows)
+            ControlChartRules.SetRowRange(_chartParams.RowStop, _chartParams.CalcRows)
+            ControlChartRules.SetRowRange(_chartParams.RowStop, _chartParams.ChartRows)
             _chartParams.First = _chartParams.CalcRows.First
             _chartParams.Last = _chartParams.CalcRows.Last
             ' First and Last span both the calculation rows and the charted rows, so data is read

@@ -6,8 +6,8 @@ Partial Friend NotInheritable Class ControlChartBuilder3
    Private Sub BuildChartData()
 
       ' Row stops are applied first, so First and Last come from the trimmed ranges.
-      ApplyRowStop(_chartParams.RowStop, _chartParams.CalcRows)
-      ApplyRowStop(_chartParams.RowStop, _chartParams.ChartRows)
+      ControlChartRules.SetRowRange(_chartParams.RowStop, _chartParams.CalcRows)
+      ControlChartRules.SetRowRange(_chartParams.RowStop, _chartParams.ChartRows)
 
       ' The working span covers both the calculation rows and the charted rows. A span of one row
       ' or fewer is rejected.
