@@ -1254,7 +1254,7 @@ Namespace Reporting
                                 With curves.Runs(plot.ProbEllipse.ID)
                                     For k As Integer = 1 To .Level
                                         If groupStats(k).ColumnCount >= 2 Then
-                                            AxisHelper.FillPolygonPoints(.Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances, AxisHelper.SelectFillFormat(k, plot.ProbEllipseFill, plot.ProbEllipse.Line, plot.Symbols), plot.Meta, gr)
+                                            AxisHelper.DrawPolygonSet(.Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances, AxisHelper.SelectFillFormat(k, plot.ProbEllipseFill, plot.ProbEllipse.Line, plot.Symbols), plot.Meta, gr)
                                         End If
                                     Next
                                 End With
