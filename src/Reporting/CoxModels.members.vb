@@ -29,7 +29,7 @@ Partial Module CoxModels
         Public PseudoRSquared As Double
         Public ConEps As Double
         Public IError As Double
-        Public ActiveTerms() As Double
+        Public ActiveTerms() As Integer
         Public MaxTerms As Double
         Public HierarchyMode As Integer
         Public ReportCounts As Integer
@@ -81,14 +81,8 @@ Partial Module CoxModels
         Public ConfidenceType As Integer
         Public ConfLevelText As String
         Public CategoryCount As Integer
-        Public ResidPRange As Double
-        Public ResidDRange As Double
-        Public HatRange As Double
-        Public DFCRange As Double
-        Public DFCBarRange As Double
-        Public DFDevRange As Double
-        Public DFChi2Range As Double
         Public ResponseCategories As Double
+        ''' <summary>Gauge limits of the diagnostics table, one per statistic (DFBetaMinMax per term).</summary>
         Public ResidPMinMax As LogLinearModels.MinMaxType
         Public ResidDMinMax As LogLinearModels.MinMaxType
         Public HatMinMax As LogLinearModels.MinMaxType
