@@ -33,36 +33,36 @@ Partial Module BarChartRenderer
                     ' Each element is cloned on its own so that no nested setting is shared
                     ' between the two charts. Clone returns Object, hence the CType back to the
                     ' element type.
-                    copy.Axis(axisIndex) = CType(Axis(axisIndex).Clone(), ChartStructures.AxisParmsType)
+                    copy.Axis(axisIndex) = CType(Axis(axisIndex).Clone(), LegendStructures.AxisParmsType)
                 Next
             End If
             copy.AxisScale = AxisScale
-            copy.BarExtendLine = CType(BarExtendLine.Clone(), ChartStructures.Line1Type)
+            copy.BarExtendLine = CType(BarExtendLine.Clone(), LegendStructures.Line1Type)
             copy.CustomExtendLine = CustomExtendLine
             copy.BarS = CType(BarS.Clone(), LegendDrawing.BarStructure)
-            copy.BoxData = CType(BoxData.Clone(), ChartStructures.BoxDataType)
-            copy.CumLine = CType(CumLine.Clone(), ChartStructures.Line1Type)
-            copy.DataLabel = CType(DataLabel.Clone(), ChartStructures.TextLineStructure)
-            copy.DataLabelPct = CType(DataLabelPct.Clone(), ChartStructures.TextLineStructure)
-            copy.DataLabelFormat = CType(DataLabelFormat.Clone(), ChartStructures.NumberFormatStructure)
-            copy.DataLabelFormatPct = CType(DataLabelFormatPct.Clone(), ChartStructures.NumberFormatStructure)
+            copy.BoxData = CType(BoxData.Clone(), LegendStructures.BoxDataType)
+            copy.CumLine = CType(CumLine.Clone(), LegendStructures.Line1Type)
+            copy.DataLabel = CType(DataLabel.Clone(), LegendStructures.TextLineStructure)
+            copy.DataLabelPct = CType(DataLabelPct.Clone(), LegendStructures.TextLineStructure)
+            copy.DataLabelFormat = CType(DataLabelFormat.Clone(), LegendStructures.NumberFormatStructure)
+            copy.DataLabelFormatPct = CType(DataLabelFormatPct.Clone(), LegendStructures.NumberFormatStructure)
             copy.DataLabelPosition = DataLabelPosition
-            copy.AxisLimits = CType(AxisLimits.Clone(), ChartStructures.DataLimitsType)
+            copy.AxisLimits = CType(AxisLimits.Clone(), LegendStructures.DataLimitsType)
             If ExtraLines IsNot Nothing Then
                 Dim extraUpper As Integer = ExtraLines.GetUpperBound(0)
                 ReDim copy.ExtraLines(extraUpper)
                 For extraIndex As Integer = 0 To extraUpper
-                    copy.ExtraLines(extraIndex) = CType(ExtraLines(extraIndex).Clone(), ChartStructures.ExtraLineStructure)
+                    copy.ExtraLines(extraIndex) = CType(ExtraLines(extraIndex).Clone(), LegendStructures.ExtraLineStructure)
                 Next
             End If
             If ExtraLineAddEnds IsNot Nothing Then
                 Dim extraEndsUpper As Integer = ExtraLineAddEnds.GetUpperBound(0)
                 ReDim copy.ExtraLineAddEnds(extraEndsUpper)
                 For extraEndsIndex As Integer = 0 To extraEndsUpper
-                    copy.ExtraLineAddEnds(extraEndsIndex) = CType(ExtraLineAddEnds(extraEndsIndex).Clone(), ChartStructures.LineAddEndsType)
+                    copy.ExtraLineAddEnds(extraEndsIndex) = CType(ExtraLineAddEnds(extraEndsIndex).Clone(), LegendStructures.LineAddEndsType)
                 Next
             End If
-            copy.ExtraSymbols = CType(ExtraSymbols.Clone(), ChartStructures.SymbolGroupsStructure)
+            copy.ExtraSymbols = CType(ExtraSymbols.Clone(), LegendStructures.SymbolGroupsStructure)
             copy.Formtype = Formtype
             copy.GapGroup = GapGroup
             copy.GapSubgroup = GapSubgroup
@@ -70,26 +70,26 @@ Partial Module BarChartRenderer
                 Dim grid1Upper As Integer = GridLine1.GetUpperBound(0)
                 ReDim copy.GridLine1(grid1Upper)
                 For grid1Index As Integer = 0 To grid1Upper
-                    copy.GridLine1(grid1Index) = CType(GridLine1(grid1Index).Clone(), ChartStructures.Line1Type)
+                    copy.GridLine1(grid1Index) = CType(GridLine1(grid1Index).Clone(), LegendStructures.Line1Type)
                 Next
             End If
             If GridLine2 IsNot Nothing Then
                 Dim grid2Upper As Integer = GridLine2.GetUpperBound(0)
                 ReDim copy.GridLine2(grid2Upper)
                 For grid2Index As Integer = 0 To grid2Upper
-                    copy.GridLine2(grid2Index) = CType(GridLine2(grid2Index).Clone(), ChartStructures.Line1Type)
+                    copy.GridLine2(grid2Index) = CType(GridLine2(grid2Index).Clone(), LegendStructures.Line1Type)
                 Next
             End If
             If Line IsNot Nothing Then
                 Dim lineUpper As Integer = Line.GetUpperBound(0)
                 ReDim copy.Line(lineUpper)
                 For lineIndex As Integer = 0 To lineUpper
-                    copy.Line(lineIndex) = CType(Line(lineIndex).Clone(), ChartStructures.ActiveLineStructure)
+                    copy.Line(lineIndex) = CType(Line(lineIndex).Clone(), LegendStructures.ActiveLineStructure)
                 Next
             End If
-            copy.Labs = CType(Labs.Clone(), ChartStructures.TitlesStructure)
-            copy.Legend = CType(Legend.Clone(), ChartStructures.LegendType)
-            copy.Meta = CType(Meta.Clone(), ChartStructures.MetaType)
+            copy.Labs = CType(Labs.Clone(), LegendStructures.TitlesStructure)
+            copy.Legend = CType(Legend.Clone(), LegendStructures.LegendType)
+            copy.Meta = CType(Meta.Clone(), LegendStructures.MetaType)
             ' Metafile is a class and is not duplicated here, so both structures refer to the same
             ' image object. Disposing it through one leaves the other holding a disposed image.
             copy.MetafileImage = MetafileImage
@@ -114,7 +114,7 @@ Partial Module BarChartRenderer
             copy.OtherActive = OtherActive
             copy.OtherLabel = OtherLabel
             copy.OtherValue = OtherValue
-            copy.PlotData = CType(PlotData.Clone(), ChartStructures.PlotDataType)
+            copy.PlotData = CType(PlotData.Clone(), LegendStructures.PlotDataType)
             copy.SortOrder = SortOrder
             copy.ReverseGroupAxisOrder = ReverseGroupAxisOrder
             copy.ReverseSubGroupOrder = ReverseSubGroupOrder
@@ -123,14 +123,14 @@ Partial Module BarChartRenderer
                 Dim extensionUpper As Integer = ExtensionLines.GetUpperBound(0)
                 ReDim copy.ExtensionLines(extensionUpper)
                 For extensionIndex As Integer = 0 To extensionUpper
-                    copy.ExtensionLines(extensionIndex) = CType(ExtensionLines(extensionIndex).Clone(), ChartStructures.ExtraLineStructure)
+                    copy.ExtensionLines(extensionIndex) = CType(ExtensionLines(extensionIndex).Clone(), LegendStructures.ExtraLineStructure)
                 Next
             End If
             If ExtensionLineAddEnds IsNot Nothing Then
                 Dim extensionEndsUpper As Integer = ExtensionLineAddEnds.GetUpperBound(0)
                 ReDim copy.ExtensionLineAddEnds(extensionEndsUpper)
                 For extensionEndsIndex As Integer = 0 To extensionEndsUpper
-                    copy.ExtensionLineAddEnds(extensionEndsIndex) = CType(ExtensionLineAddEnds(extensionEndsIndex).Clone(), ChartStructures.LineAddEndsType)
+                    copy.ExtensionLineAddEnds(extensionEndsIndex) = CType(ExtensionLineAddEnds(extensionEndsIndex).Clone(), LegendStructures.LineAddEndsType)
                 Next
             End If
             copy.NumObjects = NumObjects

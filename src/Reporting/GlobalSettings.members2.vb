@@ -3,7 +3,7 @@ Namespace Reporting
 
         ''' <summary>
         ''' The program's colour table is kept in DefaultBorder (InitializeColorTables fills it);
-        ''' the plot and form code reads it under these two names.
+        ''' the plot and form code reads it under this name.
         ''' </summary>
         Public ReadOnly Property ColorPalette As Reporting.ColorPalette.BorderStyle2
             Get
@@ -11,9 +11,10 @@ Namespace Reporting
             End Get
         End Property
 
-        Public ReadOnly Property DefaultColorPalette As Reporting.ColorPalette.BorderStyle2
+        ''' <summary>The fill table (basic fills, saturation and hue rows) is kept in DefaultGraphicsStyle.</summary>
+        Public ReadOnly Property DefaultColorPalette As Reporting.ColorPalette.PaletteLayout
             Get
-                Return DefaultBorder
+                Return DefaultGraphicsStyle
             End Get
         End Property
 

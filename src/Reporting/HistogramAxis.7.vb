@@ -784,12 +784,12 @@ Namespace Reporting
                                                                     Symbol.PcntSize = 100
                                                             End Select
                                                         Case LegendDisplayTypes.AsSquare
-                                                            Symbol.Shape.Value = SymbolType.Square
+                                                            Symbol.Shape.Value = ZENDEZO.Enums._SymbolShapes.Square
                                                             Symbol.BorderWidth = 0
                                                             Symbol.Radius = TextRadius
                                                             Symbol.PcntSize = 100
                                                         Case LegendDisplayTypes.AsCircle
-                                                            Symbol.Shape.Value = SymbolType.Circle
+                                                            Symbol.Shape.Value = ZENDEZO.Enums._SymbolShapes.Circle
                                                             Symbol.BorderWidth = 0
                                                             ' The circle form is stored with radius 0, and
                                                             ' HeightSymbol below then reduces to the text height
@@ -834,10 +834,10 @@ Namespace Reporting
                                                             ' The shape and border are set again here, since the
                                                             ' local Symbol does not keep what the dimension pass
                                                             ' set.
-                                                            Symbol.Shape.Value = SymbolType.Square
+                                                            Symbol.Shape.Value = ZENDEZO.Enums._SymbolShapes.Square
                                                             Symbol.BorderWidth = 0
                                                         Case LegendDisplayTypes.AsCircle
-                                                            Symbol.Shape.Value = SymbolType.Circle
+                                                            Symbol.Shape.Value = ZENDEZO.Enums._SymbolShapes.Circle
                                                     End Select
                                             End Select
 

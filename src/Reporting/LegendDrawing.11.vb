@@ -378,7 +378,7 @@ Partial Module LegendDrawing
     Public ShowBorder, ShowCrossBar, ShowFill, ShowSymbol, ShowRawSymbol As Integer
     Public ShowLine As Boolean
     Public JitterRawData, RawDataPercentJitter As Integer
-    Public Line As LineGroupsStructure
+    Public Line As LineType
     Public Border As LineType
     Public Fill As FillGroupsStructure
     Public Sym, RawSym As SymbolGroupsStructure
