@@ -10,7 +10,7 @@ Partial Friend Module LegendDrawing
         Friend Function Clone() As Object Implements ICloneable.Clone
             Dim copy As PTileStructure = Me
             copy.OutLine = CType(OutLine.Clone(), LegendStructures.LineType)
-            If Seg IsNot Nothing Then copy.Seg = CType(Seg.Clone(), PTileSegmentStructure())
+            If Seg IsNot Nothing Then copy.Seg = Seg.Clone()
             Return copy
         End Function
 

@@ -1,6 +1,5 @@
 Namespace Reporting
 Partial Module LegendStructures
-    <Serializable>
     Partial Public Structure ScatterPlotType
         Implements ICloneable
         Public ExtraLines2 As DataLimitsType

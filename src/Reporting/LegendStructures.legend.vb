@@ -540,5 +540,36 @@ Partial Module LegendStructures
         End Property
     End Structure
 
+    ''' <summary>The text that joins a group label and a text label in the legend; it starts empty.</summary>
+    Friend Const DefaultCombiningText As String = ""
+
+    Partial Structure TextLineStructure
+        ''' <summary>The legend titles start as plain lines without text.</summary>
+        Friend Sub InitPlainText8(ByVal n As Integer)
+            InitPlainText8(n, "")
+        End Sub
+    End Structure
+
+    Partial Structure RosePlotType
+        ' The rose plot dialog starts a new plot (GetGrobData), writes it (GetDataString) and
+        ' reads a stored one (GraphicsRead).
+        Friend Sub GetGrobData()
+            ApplyDefaults()
+        End Sub
+        Friend Function GetDataString() As String
+            Return Serialize()
+        End Function
+        Friend Sub GraphicsRead(ByVal s As String)
+            Parse(s)
+        End Sub
+    End Structure
+
+    Partial Structure FillStructure
+        ''' <summary>The one-colour form the violin plot's defaults call Initialize (Reset).</summary>
+        Friend Sub Initialize(ByVal color1 As System.Drawing.Color)
+            Reset(color1)
+        End Sub
+    End Structure
+
 End Module
 End Namespace

@@ -29,7 +29,7 @@ Partial Module PlotRenderer3
         g3 = Graphics.FromImage(TickBMP)
         Using g3
             If LOCSize = 1 Then
-                L2.DisplayOrientation = LegendStructures.LineOrientation.Vertical
+                L2.DisplayOrientation = ZENDEZO.Enums._LineDirection.Vertical
                 L2.Group(L2.Grp).Style.Width = Tickmark.Width
                 ' The tick is centred on the bitmap with a 1 pixel shift. For example, SmallSize
                 ' 20, LargeSize 40 and Length 10 give a line at x = 9 from y = 15 to y = 25.
@@ -48,7 +48,7 @@ Partial Module PlotRenderer3
                 Call RenderLineGroup(L2.DisplayOrientation, L2, Lp2, PKP)
                 g3.DrawLine(PKP, Lp2.X1, Lp2.Y1, Lp2.X2, Lp2.Y2)
             Else
-                L2.DisplayOrientation = LegendStructures.LineOrientation.Horizontal
+                L2.DisplayOrientation = ZENDEZO.Enums._LineDirection.Horizontal
                 L2.Group(L2.Grp).Style.Width = Tickmark.Width
                 ' This mirrors the vertical case with the axes swapped: the tick is centred along
                 ' x and sits 1 pixel above the middle of LargeSize.
@@ -113,13 +113,13 @@ Partial Module PlotRenderer3
             LP.Y2 = B
             ' ApplyLineStyle restyles PS for each orientation, so each call must come right before
             ' its own DrawLine.
-            Call GeometryMath.ApplyLineStyle(LegendStructures.LineOrientation.Vertical, LineGroups, LP, PS, SymbolGroups)
+            Call GeometryMath.ApplyLineStyle(ZENDEZO.Enums._LineDirection.Vertical, LineGroups, LP, PS, SymbolGroups)
             g3.DrawLine(PS, L, T, L, B)
             LP.X1 = L
             LP.X2 = R
             LP.Y1 = T
             LP.Y2 = T
-            Call GeometryMath.ApplyLineStyle(LegendStructures.LineOrientation.Horizontal, LineGroups, LP, PS, SymbolGroups)
+            Call GeometryMath.ApplyLineStyle(ZENDEZO.Enums._LineDirection.Horizontal, LineGroups, LP, PS, SymbolGroups)
             g3.DrawLine(PS, L, T, R, T)
             ' The diagonal is inset a further 15 pixels on every side. In a 60 by 60 image with
             ' margin 10 it runs from (25,35) to (35,25); if 2 × (Margin + 15) exceeds the size,
@@ -133,7 +133,7 @@ Partial Module PlotRenderer3
             LP.X2 = R
             LP.Y1 = T
             LP.Y2 = B
-            Call GeometryMath.ApplyLineStyle(LegendStructures.LineOrientation.Diagonal, LineGroups, LP, PS, SymbolGroups)
+            Call GeometryMath.ApplyLineStyle(ZENDEZO.Enums._LineDirection.Diagonal, LineGroups, LP, PS, SymbolGroups)
             g3.DrawLine(PS, L, T, R, B)
         End Using
         SmallPic.Image = KIP
@@ -171,13 +171,13 @@ Partial Module PlotRenderer3
                 ' SolidColor and BrushType are replaced.
                 F2 = GlobalSettings.DefaultColorPalette.BaseColors(1).Clone
                 F2.SolidColor = Color.FromArgb(GlobalSettings.ColorPalette.BaseColors(K))
-                F2.BrushType = LegendStructures.BrushStyle.StandardSolid
+                F2.BrushType = ZENDEZO.Enums._BrushTypes.Solid
                 RenderColorBarImage(0, ButtonWidth, ButtonHeight, Color.LightGray, F2, .DDWT.B(K).Image)
             Next K
             For K = 1 To GlobalSettings.ColorPalette.MaxSaturationIndex
                 F2 = GlobalSettings.DefaultColorPalette.BaseColors(1).Clone
                 F2.SolidColor = Color.FromArgb(GlobalSettings.ColorPalette.SaturationRowCounts(K))
-                F2.BrushType = LegendStructures.BrushStyle.StandardSolid
+                F2.BrushType = ZENDEZO.Enums._BrushTypes.Solid
                 ' With BaseCount 50 and MaxSaturationIndex 10, the saturation swatches take B(51)
                 ' to B(60) and the hue swatches start at B(61).
                 RenderColorBarImage(0, ButtonWidth, ButtonHeight, Color.LightGray, F2, .DDWT.B(K + GlobalSettings.ColorPalette.BaseCount).Image)
@@ -185,7 +185,7 @@ Partial Module PlotRenderer3
             For K = 1 To GlobalSettings.ColorPalette.MaxHueIndex
                 F2 = GlobalSettings.DefaultColorPalette.BaseColors(1).Clone
                 F2.SolidColor = Color.FromArgb(GlobalSettings.ColorPalette.HueRowCounts(K))
-                F2.BrushType = LegendStructures.BrushStyle.StandardSolid
+                F2.BrushType = ZENDEZO.Enums._BrushTypes.Solid
                 RenderColorBarImage(0, ButtonWidth, ButtonHeight, Color.LightGray, F2, .DDWT.B(K + GlobalSettings.ColorPalette.BaseCount + GlobalSettings.ColorPalette.MaxSaturationIndex).Image)
             Next K
         End With

@@ -94,16 +94,16 @@ Partial Public NotInheritable Class CFPlotFrm
         Select Case _scatterPlot.Axis(1).Scale
             ' Only Axis(1)'s scale is checked for the lower pair. Numeric, or any scale other than
             ' Log10, leaves the flags as they are.
-            Case Reporting.LegendStructures.AxisLogOrNumeric.Numeric
-            Case Reporting.LegendStructures.AxisLogOrNumeric.Log10
+            Case ZENDEZO.Enums._AxisScale.Linear
+            Case ZENDEZO.Enums._AxisScale.Log
                 _lowerMajorMarks = 0
                 _itemIndex = 0
         End Select
 
         ' Only Axis(2)'s scale is checked for the upper pair.
         Select Case _scatterPlot.Axis(2).Scale
-            Case Reporting.LegendStructures.AxisLogOrNumeric.Numeric
-            Case Reporting.LegendStructures.AxisLogOrNumeric.Log10
+            Case ZENDEZO.Enums._AxisScale.Linear
+            Case ZENDEZO.Enums._AxisScale.Log
                 _seriesIndex = 0
                 _groupIndex = 0
         End Select
