@@ -233,7 +233,7 @@ Partial Friend Module LegendRenderer
     ''' Resets Density to fixed defaults and leaves Active at 0. The border gets a black vertical
     ''' line style, and the fill starts yellow.
     ''' </summary>
-    Private Sub SetDefaultDensityParms(ByVal Group As Integer, ByRef Density As LegendDrawing.DensityParmsStructure)
+    Friend Sub SetDefaultDensityParms(ByVal Group As Integer, ByRef Density As LegendDrawing.DensityParmsStructure)
 
         Density.Version = 0
         Density.Active = 0
