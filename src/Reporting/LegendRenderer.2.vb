@@ -364,7 +364,7 @@ Namespace Reporting
 					End If
 
 					Select Case Gr.PlotType
-						Case PlotKind.Second
+						Case ZENDEZO.Enums.PlotKind.Second
 							SetDefaultErrorbarFromType(CType(Dat.SPL.ProcDataInputType, _ProcDataInputType), CType(Dat.SPL.YErrorInputType, _UserErrorInputType), Gr.ErrBar, CType(Dat.SPL.GraphicsInitType, _GraphicsInitType), Dat.SPL.Labels)
 
 					End Select

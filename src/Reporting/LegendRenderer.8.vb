@@ -29,7 +29,7 @@ Partial Module LegendRenderer
             ' show only with more than one factor. Every other kind always shows groups, but its
             ' legend is active only with more than one factor.
             Select Case PlotType
-                Case PlotKind.Sixth
+                Case ZENDEZO.Enums.PlotKind.Sixth
                     Legend.ShowGroups = If(NumFactors = 1, 0, 1)
                     Legend.Active = 1
                     LegendBP.Active = 1
@@ -117,7 +117,7 @@ Partial Module LegendRenderer
                 Case 1
                     GapSubgroup = 0
                     Select Case PlotType
-                        Case PlotKind.Fifth
+                        Case ZENDEZO.Enums.PlotKind.Fifth
                             GapGroup = 0
                         Case Else
                             GapGroup = 40
@@ -604,7 +604,7 @@ Partial Module LegendRenderer
             F = StringTable.ReadString(207165)
             ' Only PlotKind.Second changes the Y label. For the other plot kinds F stays the
             ' single string read above.
-            If PlotType = PlotKind.Second Then
+            If PlotType = ZENDEZO.Enums.PlotKind.Second Then
                 Select Case e
                     Case _ProcDataInputType.Summary
                         F = F & StringTable.ReadString(565764)

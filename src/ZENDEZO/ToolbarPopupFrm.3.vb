@@ -13,6 +13,14 @@ Partial Public NotInheritable Class ToolbarPopupFrm
 		SecondOption = 1
 		ThirdOption = 2
 		FourthOption = 3
+		' The toolbar buttons open the same four panels under these names.
+		Filter2 = FirstOption
+		GroupBy = SecondOption
+		ReportOptions = ThirdOption
+		Transformation = FourthOption
+		This = FirstOption
+		Action = SecondOption
+		More = ThirdOption
 	End Enum
 	
 	
