@@ -420,7 +420,7 @@ Namespace Reporting
                         Call HistogramAxis.ComputeHistogram(bp.HP, scaledY, scaledOrder, orderedGroups)
                     End If
 
-                    If bp.PlotType = PlotKind.Slot1 Then StemAndLeafParts(inParms.SPL.ProcDataInputType, inParms.SPL.YErrorInputType, bp.ErrBar, inParms.SPL.GraphicsInitType, inParms.SPL.Labels)
+                    If bp.PlotType = PlotKind.Slot1 Then SetDefaultErrorbarFromType(inParms.SPL.ProcDataInputType, inParms.SPL.YErrorInputType, bp.ErrBar, inParms.SPL.GraphicsInitType, inParms.SPL.Labels)
 
                     ' Templates are filled with run values before the axis scaling and legend
                     ' layout use the text. Each filled line is reverted by RestoreTextLine at the

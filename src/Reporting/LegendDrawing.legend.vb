@@ -408,5 +408,186 @@ Partial Friend Module LegendDrawing
 
     End Structure
 
+	''' <summary>
+	''' The box plot's range, as the violin plot's (UpdateBoxPlotRange): widens DataMaximum and
+	''' DataMinimum to the whiskers and the outliers shown, for the box and combination plots.
+	''' </summary>
+	Friend Sub GetBoxPlotExtents(ByRef DataMaximum As Double, ByRef DataMinimum As Double, ByRef PlotData As BoxPlotStructure, ByRef BoxStats() As LegendStructures.FiveNumberSummaryType, ByRef iOrderedGroup() As Integer, ByRef OrderedData() As Double, ByRef iOrderedRecord() As Integer)
+
+		Dim iPlot As Integer
+		Dim MoreOutliers As Boolean
+		Dim Plot As Integer
+		Dim iUsing As Integer
+		Dim Group1 As Integer
+		Dim Group2 As Integer
+		Dim Max As Double
+		Dim Min As Double
+		Dim SubGroup As Integer
+
+		Select Case PlotData.PlotType
+		Case PlotKind.Slot0, PlotKind.Slot6
+
+			If PlotData.PlotType = PlotKind.Slot6 AndAlso PlotData.Box.ShowBoxPlot = 0 Then Exit Sub 'No graph
+
+			Min = 1.7E+308
+			Max = -1.7E+308
+
+
+			For Group1 = 1 To PlotData.BD.NumGrp1s
+
+				For Group2 = 1 To PlotData.BD.NumGrp2s
+
+					iUsing = PlotData.BD.iGroup(Group1, Group2)
+
+					If BoxStats(iUsing).UpperAdjacent > Max Then Max = BoxStats(iUsing).UpperAdjacent
+
+					If BoxStats(iUsing).LowerAdjacent < Min Then Min = BoxStats(iUsing).LowerAdjacent
+					MoreOutliers = False
+					If PlotData.Box.Side(0).ShowSevereOutliers = 1 Then
+
+						For Plot = PlotData.Box.N To 1 Step -1
+
+							If iOrderedGroup(Plot) = iUsing Then
+
+								If OrderedData(iOrderedRecord(Plot)) > BoxStats(iUsing).UpperSevere Then
+									MoreOutliers = True
+									If OrderedData(iOrderedRecord(Plot)) > Max Then Max = OrderedData(iOrderedRecord(Plot))
+								Else
+									Exit For
+								End If
+
+							End If
+
+						Next Plot
+
+					End If
+
+					If MoreOutliers = False AndAlso PlotData.Box.Side(0).ShowMildOutliers = 1 Then
+
+						For Plot = PlotData.Box.N To 1 Step -1
+
+							If iOrderedGroup(Plot) = iUsing Then
+
+								If OrderedData(iOrderedRecord(Plot)) <= BoxStats(iUsing).UpperSevere Then
+
+									If OrderedData(iOrderedRecord(Plot)) > BoxStats(iUsing).UpperAdjacent Then
+										If OrderedData(iOrderedRecord(Plot)) > Max Then Max = OrderedData(iOrderedRecord(Plot))
+									Else
+										Exit For
+									End If
+
+								End If
+
+							End If
+
+						Next Plot
+
+					End If
+
+					If PlotData.Box.NumSections = 1 Then
+
+						iPlot = 1
+
+					Else
+
+						iPlot = 0
+
+					End If
+
+
+					MoreOutliers = False
+					If PlotData.Box.Side(iPlot).ShowSevereOutliers = 1 Then
+
+						For SubGroup = 1 To PlotData.Box.N
+
+							If iOrderedGroup(SubGroup) = iUsing Then
+
+								If OrderedData(iOrderedRecord(SubGroup)) < BoxStats(iUsing).LowerSevere Then
+									MoreOutliers = True
+									If OrderedData(iOrderedRecord(SubGroup)) < Min Then Min = OrderedData(iOrderedRecord(SubGroup))
+								Else
+									Exit For
+								End If
+
+							End If
+
+						Next SubGroup
+
+					End If
+
+					If MoreOutliers = False AndAlso PlotData.Box.Side(iPlot).ShowMildOutliers = 1 Then
+
+						For SubGroup = 1 To PlotData.Box.N
+
+							If iOrderedGroup(SubGroup) = iUsing Then
+
+								If OrderedData(iOrderedRecord(SubGroup)) >= BoxStats(iUsing).LowerSevere Then
+
+									If OrderedData(iOrderedRecord(SubGroup)) < BoxStats(iUsing).LowerAdjacent Then
+										If OrderedData(iOrderedRecord(SubGroup)) < Min Then Min = OrderedData(iOrderedRecord(SubGroup))
+									Else
+										Exit For
+									End If
+
+								End If
+
+							End If
+
+						Next SubGroup
+					End If
+
+				Next Group2
+
+			Next Group1
+
+			If Max > DataMaximum Then DataMaximum = Max
+
+			If Min < DataMinimum Then DataMinimum = Min
+
+		End Select
+
+	End Sub
+
+    ''' <summary>
+    ''' The legend of a dot plot: each group's entry takes the colour of its symbols, laid out and
+    ''' drawn as the fill entries are (DrawLegendEntries, pass Kind).
+    ''' </summary>
+    Public Sub LayoutLegendEntries(ByVal Kind As Integer, ByVal Groups As Integer, ByVal Symbols As LegendStructures.SymbolGroupsStructure, ByVal GroupLabel() As String, ByRef Legend As LegendStructures.LegendType, ByRef Graphic As Graphics)
+        Dim Fills As LegendStructures.FillGroupsStructure = SymbolFills(Symbols)
+        DrawLegendEntries(Kind, ZENDEZO.Enums._FormType.DotPlotFrm1, 0, Groups, Fills, Fills, GroupLabel, Legend, Graphic)
+    End Sub
+
+    ''' <summary>
+    ''' The legend of an error bar plot: the entries take the colours of the symbols when the
+    ''' means are shown as symbols, else those of the bars' fill.
+    ''' </summary>
+    Public Sub DrawLegendSymbols(ByVal Kind As Integer, ByVal FormType As ZENDEZO.Enums._FormType, ByVal Groups As Integer, ByVal ErrBar As ErrorBarStructure, ByVal GroupLabel() As String, ByRef Legend As LegendStructures.LegendType, ByRef Graphic As Graphics)
+        Dim Fills As LegendStructures.FillGroupsStructure
+        If ErrBar.ShowSymbol <> 0 Then
+            Fills = SymbolFills(ErrBar.Sym)
+        Else
+            Fills = ErrBar.Fill
+        End If
+        DrawLegendEntries(Kind, FormType, 0, Groups, Fills, Fills, GroupLabel, Legend, Graphic)
+    End Sub
+
+    ''' <summary>The fills of a symbol set, group by group, with the same format source.</summary>
+    Private Function SymbolFills(ByVal Symbols As LegendStructures.SymbolGroupsStructure) As LegendStructures.FillGroupsStructure
+        Dim Fills As LegendStructures.FillGroupsStructure
+        Dim G As Integer
+        Fills.FormatSource = Symbols.FormatSource
+        If Symbols.Group Is Nothing Then
+            ReDim Fills.Group(0)
+            Return Fills
+        End If
+        Fills.NumGroups = Symbols.Group.GetUpperBound(0)
+        ReDim Fills.Group(Fills.NumGroups)
+        For G = 0 To Fills.NumGroups
+            Fills.Group(G).Fill = CType(Symbols.Group(G).Fill.Clone(), LegendStructures.FillStructure)
+            Fills.Group(G).Transparency = Symbols.Group(G).FillTransparency
+        Next G
+        Return Fills
+    End Function
+
 End Module
 End Namespace
