@@ -571,5 +571,19 @@ Partial Module LegendStructures
         End Sub
     End Structure
 
+    ''' <summary>
+    ''' The group a settings structure draws with: its current group Grp, kept within 0 to
+    ''' NumGroups so the per-group arrays can be indexed with it.
+    ''' </summary>
+    Friend Function ClampGroupIndex(ByVal Grp As Integer, ByVal NumGroups As Integer) As Integer
+        If Grp < 0 Then Return 0
+        If Grp > NumGroups Then Return SpecialFunctions.Max(NumGroups, 0)
+        Return Grp
+    End Function
+
+    Friend Function GetGroupIndex(ByVal Grp As Integer, ByVal NumGroups As Integer) As Integer
+        Return ClampGroupIndex(Grp, NumGroups)
+    End Function
+
 End Module
 End Namespace
