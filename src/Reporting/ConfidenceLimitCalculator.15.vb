@@ -26,7 +26,7 @@ Namespace Reporting
                     ' the remaining rows are group 2.
                     ModelState.N = ModelState.NumRow
                     ReDim _sampleRecords(ModelState.N)
-                    ReDim _factorLabels(PlotSettings.NumGroups)
+                    ReDim _factorLabels(_scatterBuilder.NumGroups)
                     _factorLabels(1) = StringTable.ReadString(828391)
                     _factorLabels(2) = StringTable.ReadString(622431)
                     For _columnIndex = 1 To ModelState.N
@@ -44,13 +44,13 @@ Namespace Reporting
                         End With
                     Next
 
-                    PlotSettings.NumRows = ModelState.N
+                    _scatterBuilder.NumRows = ModelState.N
                 Else
                     ' One slot per entry plus one for the pooled summary row.
                     ModelState.N = ModelState.NumEntries + 1
                     ReDim _sampleRecords(ModelState.N)
-                    ReDim _factorLabels(PlotSettings.NumGroups)
-                    _factorLabels(PlotSettings.NumGroups) = StringTable.ReadString(622431)
+                    ReDim _factorLabels(_scatterBuilder.NumGroups)
+                    _factorLabels(_scatterBuilder.NumGroups) = StringTable.ReadString(622431)
                     _marginLeft = 0
                     ' The outer loop over groups lists the rows group by group, whatever their
                     ' order in _rows. _marginLeft is the running output position here.
@@ -89,7 +89,7 @@ Namespace Reporting
                         .BaseValue = _rows(ModelState.NumEntries + ModelState.NumColumns + 1).BaseValue
                         .Index = 1
                     End With
-                    PlotSettings.NumRows = ModelState.N
+                    _scatterBuilder.NumRows = ModelState.N
                 End If
             End If
 
@@ -191,10 +191,10 @@ Namespace Reporting
                 Ind(ModelState.N) = CInt(_sampleRecords(ModelState.N).BaseValue)
             End With
             With SPInParms
-                .NumGrp1s = SpecialFunctions.NumDistinct(PlotSettings.NumGroups, 1)
+                .NumGrp1s = SpecialFunctions.NumDistinct(_scatterBuilder.NumGroups, 1)
                 .NumGrp2s = SpecialFunctions.NumDistinct(1, 1)
                 .NumGroups = .NumGrp1s
-                ' _factorLabels was sized to PlotSettings.NumGroups, so .NumGroups must stay
+                ' _factorLabels was sized to _scatterBuilder.NumGroups, so .NumGroups must stay
                 ' within that size or the copies below throw.
                 ReDim .GroupName(.NumGroups)
                 For _startRow = 1 To .NumGroups
