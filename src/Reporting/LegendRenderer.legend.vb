@@ -302,6 +302,19 @@ Partial Module LegendRenderer
             SetLabelLayout()
         End Sub
 
+        ' Initialize runs the same three steps as the box plot's Configure under these names: the
+        ' plot kind from the form (SetPlotType), the layers shown (SetSubOrder) and, last, the axis
+        ' label layout (SetLabelLayout).
+        Friend Sub InitializePlot()
+            SetPlotType()
+        End Sub
+        Friend Sub SubGroupOrderDefaults()
+            SetSubOrder()
+        End Sub
+        Friend Sub InitializeDefaults()
+            SetLabelLayout()
+        End Sub
+
     End Structure
 
 End Module
