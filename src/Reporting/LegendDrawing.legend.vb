@@ -589,5 +589,23 @@ Partial Friend Module LegendDrawing
         Return Fills
     End Function
 
+    ''' <summary>
+    ''' Fills the first pointCount points as one polygon with fill at the given transparency
+    ''' (percent); a gradient spans extent, the points' bounding box. style picks the gradient
+    ''' form, as in CreateFillBrushWithOpacity.
+    ''' </summary>
+    Friend Sub DrawFilledPolygon(ByVal style As Integer, ByVal transparency As Integer, ByVal fill As LegendStructures.FillStructure, ByVal pointCount As Integer, ByVal points() As Point, ByVal extent As LegendStructures.XYMinMaxType, ByRef canvas As Graphics)
+        Dim shape() As Point
+        Dim brush As Brush = Nothing
+        If points Is Nothing OrElse pointCount < 3 Then Exit Sub
+        ReDim shape(SpecialFunctions.Min(pointCount, points.Length) - 1)
+        Array.Copy(points, shape, shape.Length)
+        fill.Bounds = New RectangleF(extent.XMin, extent.YMin, extent.XMax - extent.XMin, extent.YMax - extent.YMin)
+        PlotRenderer3.CreateFillBrushWithOpacity(style, fill, transparency, brush)
+        If brush Is Nothing Then Exit Sub
+        canvas.FillPolygon(brush, shape)
+        brush.Dispose()
+    End Sub
+
 End Module
 End Namespace

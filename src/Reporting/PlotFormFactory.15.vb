@@ -474,7 +474,7 @@ Partial Module PlotFormFactory
 
         ' MainForm supplies the reference device context, so its window handle must be creatable
         ' when this runs.
-        ret = My.Forms.MainForm.CreateGraphics
+        ret = My.Forms.GrdFrm.CreateGraphics
         hgraphics = ret.GetHdc
         mf = New System.Drawing.Imaging.Metafile(imagefilename, hgraphics)
         ' The HDC must be released before the Graphics object is disposed or used again, because
