@@ -14,8 +14,8 @@ Namespace Reporting
 			
 			Dim d, e, g, i As Integer
 			
-			CopyRowRange(_xbarParams.RowStop, _xbarParams.CalcRows)
-			CopyRowRange(_xbarParams.RowStop, _xbarParams.ChartRows)
+			ControlChartRules.SetRowRange(_xbarParams.RowStop, _xbarParams.CalcRows)
+			ControlChartRules.SetRowRange(_xbarParams.RowStop, _xbarParams.ChartRows)
 			
 			_xbarParams.First = _xbarParams.CalcRows.First
 			_xbarParams.Last = _xbarParams.CalcRows.Last
