@@ -16,5 +16,27 @@ Namespace Reporting
             Return 0
         End Function
 
+        ''' <summary>
+        ''' Shows a panel object's new value in its text box: the callers store the value in the
+        ''' panel object first and then hand it to the control of the same index.
+        ''' </summary>
+        Public Sub SetPanelText(ByVal index As Integer, ByVal value As Object, ByVal panel As ZENDEZO.PanelFrm)
+            If panel Is Nothing OrElse panel.Textbox1 Is Nothing Then Exit Sub
+            If index < 0 OrElse index > panel.Textbox1.GetUpperBound(0) Then Exit Sub
+            If panel.Textbox1(index) IsNot Nothing Then panel.Textbox1(index).Text = CStr(value)
+        End Sub
+
+        Public Sub SetPanelValue(ByVal index As Integer, ByVal value As Object, ByVal panel As ZENDEZO.PanelFrm)
+            SetPanelText(index, value, panel)
+        End Sub
+
+        Public Sub UpdatePanelText(ByVal index As Integer, ByVal value As Object, ByVal panel As ZENDEZO.PanelFrm)
+            SetPanelText(index, value, panel)
+        End Sub
+
+        Public Sub UpdatePanelValue(ByVal index As Integer, ByVal value As Object, ByVal panel As ZENDEZO.PanelFrm)
+            SetPanelText(index, value, panel)
+        End Sub
+
     End Module
 End Namespace
