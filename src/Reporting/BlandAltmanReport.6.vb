@@ -106,7 +106,7 @@ Namespace Reporting
 
                 ReDim _panelData(6)
                 _panelData(1) = StringTable.ReadString(939758)
-                _panelData(2) = ListSamples.FormatNumberValue(_analysis.Agr.N, StringTable.ReadString(5922))
+                _panelData(2) = ListSamples.FormatNumberValue(_analysis.Agr.SampleSize, StringTable.ReadString(5922))
                 _panelData(3) = ListSamples.FormatNumberValue(_analysis.Agr.LowLimit, _title)
                 ' Both limit rows show SDLimit in the standard-deviation column and Agr.N as their
                 ' count. They do not use the differences' values.
@@ -117,7 +117,7 @@ Namespace Reporting
 
                 ReDim _panelData(6)
                 _panelData(1) = StringTable.ReadString(939807)
-                _panelData(2) = ListSamples.FormatNumberValue(_analysis.Agr.N, StringTable.ReadString(5922))
+                _panelData(2) = ListSamples.FormatNumberValue(_analysis.Agr.SampleSize, StringTable.ReadString(5922))
                 _panelData(3) = ListSamples.FormatNumberValue(_analysis.Agr.UpLimit, _title)
                 _panelData(4) = ListSamples.FormatNumberValue(_analysis.Agr.SDLimit, _yLabel)
                 _panelData(5) = ListSamples.FormatNumberValue(_analysis.Agr.UpLimitLCL, _title)

@@ -18,24 +18,24 @@ Namespace Reporting
             Dim SPInParms As New LegendStructures.SpInParmsType
 
             ConfigureLayout()
-            ' _sampleRecords and ModelState.N are rebuilt only at level 1. At any other level,
+            ' _sampleRecords and _options.Rounding are rebuilt only at level 1. At any other level,
             ' whatever they already hold is plotted.
             If _forestLevel = 1 Then
                 If _isPrinting = False Then
                     ' Every row is copied in its own order. Rows up to NumEntries are group 1 and
                     ' the remaining rows are group 2.
-                    ModelState.N = ModelState.NumRow
-                    ReDim _sampleRecords(ModelState.N)
-                    ReDim _factorLabels(PlotSettings.NumGroups)
+                    _options.Rounding = _options.LastRow
+                    ReDim _sampleRecords(_options.Rounding)
+                    ReDim _factorLabels(_scatterBuilder.NumGroups)
                     _factorLabels(1) = StringTable.ReadString(828391)
                     _factorLabels(2) = StringTable.ReadString(622431)
-                    For _columnIndex = 1 To ModelState.N
+                    For _columnIndex = 1 To _options.Rounding
                         With _sampleRecords(_columnIndex)
-                            .Number = If(_columnIndex <= ModelState.NumEntries, 1, 2)
+                            .Number = If(_columnIndex <= _options.Delay, 1, 2)
                             .Label = _rows(_columnIndex).Label
                             ' Buffer is the reverse position. With N = 5, row 1 gets 5 and row 5
                             ' gets 1.
-                            .Buffer = ModelState.N - _columnIndex + 1
+                            .Buffer = _options.Rounding - _columnIndex + 1
                             .Reserve = _rows(_columnIndex).Estimates(1).Value
                             .Scale = _rows(_columnIndex).Estimates(1).Lower
                             .Payload = _rows(_columnIndex).Estimates(1).Upper
@@ -44,26 +44,26 @@ Namespace Reporting
                         End With
                     Next
 
-                    PlotSettings.NumRows = ModelState.N
+                    _scatterBuilder.NumRows = _options.Rounding
                 Else
                     ' One slot per entry plus one for the pooled summary row.
-                    ModelState.N = ModelState.NumEntries + 1
-                    ReDim _sampleRecords(ModelState.N)
-                    ReDim _factorLabels(PlotSettings.NumGroups)
-                    _factorLabels(PlotSettings.NumGroups) = StringTable.ReadString(622431)
+                    _options.Rounding = _options.Delay + 1
+                    ReDim _sampleRecords(_options.Rounding)
+                    ReDim _factorLabels(_scatterBuilder.NumGroups)
+                    _factorLabels(_scatterBuilder.NumGroups) = StringTable.ReadString(622431)
                     _marginLeft = 0
                     ' The outer loop over groups lists the rows group by group, whatever their
                     ' order in _rows. _marginLeft is the running output position here.
-                    For _pageNumber = 1 To ModelState.NumColumns
-                        For _columnIndex = 1 To ModelState.NumEntries
+                    For _pageNumber = 1 To _options.Decimals
+                        For _columnIndex = 1 To _options.Delay
                             If _rows(_columnIndex).Group = _pageNumber Then
                                 _marginLeft = _marginLeft + 1
                                 With _sampleRecords(_marginLeft)
                                     .Number = _pageNumber
                                     ' The same label is written again for every row of a group.
-                                    _factorLabels(.Number) = ModelState.SpreadGroups(_rows(_columnIndex).Group)
+                                    _factorLabels(.Number) = _options.Aliases(_rows(_columnIndex).Group)
                                     .Label = _rows(_columnIndex).Label
-                                    .Buffer = ModelState.N - _marginLeft + 1
+                                    .Buffer = _options.Rounding - _marginLeft + 1
                                     .Reserve = _rows(_columnIndex).Estimates(1).Value
                                     .Scale = _rows(_columnIndex).Estimates(1).Lower
                                     .Payload = _rows(_columnIndex).Estimates(1).Upper
@@ -80,24 +80,24 @@ Namespace Reporting
                     _marginLeft = _marginLeft + 1
                     With _sampleRecords(_marginLeft)
                         ' The pooled row gets its own group, one past the last real group.
-                        .Number = ModelState.NumColumns + 1
+                        .Number = _options.Decimals + 1
                         .Label = StringTable.ReadString(525888)
-                        .Buffer = ModelState.N - _marginLeft + 1
-                        .Reserve = _rows(ModelState.NumEntries + ModelState.NumColumns + 1).Estimates(1).Value
-                        .Scale = _rows(ModelState.NumEntries + ModelState.NumColumns + 1).Estimates(1).Lower
-                        .Payload = _rows(ModelState.NumEntries + ModelState.NumColumns + 1).Estimates(1).Upper
-                        .BaseValue = _rows(ModelState.NumEntries + ModelState.NumColumns + 1).BaseValue
+                        .Buffer = _options.Rounding - _marginLeft + 1
+                        .Reserve = _rows(_options.Delay + _options.Decimals + 1).Estimates(1).Value
+                        .Scale = _rows(_options.Delay + _options.Decimals + 1).Estimates(1).Lower
+                        .Payload = _rows(_options.Delay + _options.Decimals + 1).Estimates(1).Upper
+                        .BaseValue = _rows(_options.Delay + _options.Decimals + 1).BaseValue
                         .Index = 1
                     End With
-                    PlotSettings.NumRows = ModelState.N
+                    _scatterBuilder.NumRows = _options.Rounding
                 End If
             End If
 
 
             ' All arrays here are 1-based and element 0 is not used.
-            ReDim Ind(ModelState.N)
-            Data.SPL.NumRows = ModelState.N
-            ForestData.NumRows = ModelState.N
+            ReDim Ind(_options.Rounding)
+            Data.SPL.NumRows = _options.Rounding
+            ForestData.NumRows = _options.Rounding
             ReDim ForestData.RowNo(ForestData.NumRows)
             ReDim ForestData.RowInd(ForestData.NumRows)
             ReDim ForestData.RowLabIn(ForestData.NumRows)
@@ -111,22 +111,22 @@ Namespace Reporting
             Next I
 
             ReDim Data.XYData(Data.SPL.NumRows)
-            ReDim Data.SPL.GroupName(ModelState.NumColumns)
-            For J As Integer = 1 To ModelState.NumColumns
+            ReDim Data.SPL.GroupName(_options.Decimals)
+            For J As Integer = 1 To _options.Decimals
                 Data.SPL.GroupName(J) = _factorLabels(J)
             Next
             ' There is one extra slot for the pooled summary group.
-            ReDim Data.SPL.Grp1Name(ModelState.NumColumns + 1)
+            ReDim Data.SPL.Grp1Name(_options.Decimals + 1)
             If (Data.SPL.NumGrp2s = 1) Then
-                For J As Integer = 1 To ModelState.NumColumns
+                For J As Integer = 1 To _options.Decimals
                     Data.SPL.Grp1Name(J) = StringTable.ReadString(1219656) & J.ToString
                 Next
-                Data.SPL.Grp1Name(ModelState.NumColumns + 1) = StringTable.ReadString(181901)
+                Data.SPL.Grp1Name(_options.Decimals + 1) = StringTable.ReadString(181901)
             Else
-                For J As Integer = 1 To ModelState.NumColumns
+                For J As Integer = 1 To _options.Decimals
                     Data.SPL.Grp1Name(J) = StringTable.ReadString(62041) & J.ToString
                 Next
-                Data.SPL.Grp1Name(ModelState.NumColumns + 1) = StringTable.ReadString(181901)
+                Data.SPL.Grp1Name(_options.Decimals + 1) = StringTable.ReadString(181901)
             End If
 
             Select Case _forestSubType
@@ -142,14 +142,14 @@ Namespace Reporting
                     SPInParms.Labels.LabelY = StringTable.ReadString(1216939)
             End Select
 
-            If (ModelState.NumFactors > 0) Then
-                SPInParms.Labels.LabelX = ProcDataHelpers.GetVarDisplayName(ModelState.Factor(ModelState.NumFactors), ModelState.NoLevels, 0)
+            If (_options.Sections > 0) Then
+                SPInParms.Labels.LabelX = ProcDataHelpers.GetVarDisplayName(_options.Factors(_options.Sections), _options.Exponent, 0)
             Else
                 SPInParms.Labels.LabelX = StringTable.ReadString(1219656)
             End If
 
-            If (ModelState.NumColumns > 1) Then
-                SPInParms.Labels.GroupLabel = ProcDataHelpers.GetVarDisplayName(ModelState.Factor(ModelState.GrpFactors), ModelState.NoLevels, 0)
+            If (_options.Decimals > 1) Then
+                SPInParms.Labels.GroupLabel = ProcDataHelpers.GetVarDisplayName(_options.Factors(_options.Periods), _options.Exponent, 0)
             Else
                 SPInParms.Labels.GroupLabel = StringTable.ReadString(1219656)
             End If
@@ -161,7 +161,7 @@ Namespace Reporting
             ReDim Ind(Data.SPL.NumRows)
             ' Only rows 1 to N - 1 are filled here. Row N is taken to be the pooled row and is set
             ' apart below.
-            For J As Integer = 1 To ModelState.N - 1
+            For J As Integer = 1 To _options.Rounding - 1
                 Data.XYData(J).Grp1 = _sampleRecords(J).Number
                 Data.XYData(J).Grp2 = 1
                 Data.XYData(J).Group = J
@@ -179,22 +179,22 @@ Namespace Reporting
             Next J
             ' Unlike the other rows, the pooled row uses X = N and its own group, and it gets no
             ' Text.
-            With Data.XYData(ModelState.N)
-                .Grp1 = ModelState.NumColumns + 1
+            With Data.XYData(_options.Rounding)
+                .Grp1 = _options.Decimals + 1
                 .Grp2 = 1
-                .Group = ModelState.N
-                .Y = _sampleRecords(ModelState.N).Reserve
-                .X = ModelState.N
-                .Z = _sampleRecords(ModelState.N).Payload - _sampleRecords(ModelState.N).Reserve
-                .YLow = _sampleRecords(ModelState.N).Scale
-                .YHigh = _sampleRecords(ModelState.N).Payload
-                Ind(ModelState.N) = CInt(_sampleRecords(ModelState.N).BaseValue)
+                .Group = _options.Rounding
+                .Y = _sampleRecords(_options.Rounding).Reserve
+                .X = _options.Rounding
+                .Z = _sampleRecords(_options.Rounding).Payload - _sampleRecords(_options.Rounding).Reserve
+                .YLow = _sampleRecords(_options.Rounding).Scale
+                .YHigh = _sampleRecords(_options.Rounding).Payload
+                Ind(_options.Rounding) = CInt(_sampleRecords(_options.Rounding).BaseValue)
             End With
             With SPInParms
-                .NumGrp1s = SpecialFunctions.NumDistinct(PlotSettings.NumGroups, 1)
+                .NumGrp1s = SpecialFunctions.NumDistinct(_scatterBuilder.NumGroups, 1)
                 .NumGrp2s = SpecialFunctions.NumDistinct(1, 1)
                 .NumGroups = .NumGrp1s
-                ' _factorLabels was sized to PlotSettings.NumGroups, so .NumGroups must stay
+                ' _factorLabels was sized to _scatterBuilder.NumGroups, so .NumGroups must stay
                 ' within that size or the copies below throw.
                 ReDim .GroupName(.NumGroups)
                 For _startRow = 1 To .NumGroups

@@ -12,7 +12,7 @@ Partial Module PlotLayout
 
 		'Begin;
 		If GrpMeanType.N < 1 Then Return
-		Agree.N = GrpMeanType.N
+		Agree.SampleSize = GrpMeanType.N
 		Agree.DiffMean = GrpMeanType.Mean
 		Agree.DiffSD = GrpMeanType.StdDev
 
@@ -29,19 +29,19 @@ Partial Module PlotLayout
 		Agree.SDLimit = -1.7E+308
 
 		'Exit If N <2;
-		If Agree.N <= 1 Then Return
+		If Agree.SampleSize <= 1 Then Return
 
 		'Average line ("Diff") limits first;
 		Agree.LowLimit = Agree.DiffMean - Math.Abs(Agree.DiffSD * Agree.LmtMultiplier)
 		Agree.UpLimit = Agree.DiffMean + Math.Abs(Agree.DiffSD * Agree.LmtMultiplier)
 		' The quantile at alpha/2 is the lower tail and is negative, so Abs gives the two-sided t
 		' multiplier with N-1 degrees of freedom.
-		Agree.TMult = Math.Abs(DistributionFunctions.ComputeQuantile(Agree.CIAlpha / 2, Agree.N - 1))
+		Agree.TMult = Math.Abs(DistributionFunctions.ComputeQuantile(Agree.CIAlpha / 2, Agree.SampleSize - 1))
 		' This is the SE factor for a limit, sqrt(1/N + k^2/(2(N-1))). For example, N=10 and
 		' k=1.96 give sqrt(0.1+0.2134)=0.56 times DiffSD.
-		Agree.SDLimit = (1 / Agree.N) + ((Agree.LmtMultiplier * Agree.LmtMultiplier) / (Agree.N + Agree.N - 2))
+		Agree.SDLimit = (1 / Agree.SampleSize) + ((Agree.LmtMultiplier * Agree.LmtMultiplier) / (Agree.SampleSize + Agree.SampleSize - 2))
 		Agree.SDLimit = Math.Sqrt(Math.Abs(Agree.SDLimit)) * Agree.DiffSD
-		SEMean = Agree.DiffSD / Math.Sqrt(Agree.N)
+		SEMean = Agree.DiffSD / Math.Sqrt(Agree.SampleSize)
 		Agree.LowLimitLCL = Agree.LowLimit - (Agree.SDLimit * Agree.TMult)
 		Agree.LowLimitUCL = Agree.LowLimit + (Agree.SDLimit * Agree.TMult)
 		Agree.UpLimitLCL = Agree.UpLimit - (Agree.SDLimit * Agree.TMult)

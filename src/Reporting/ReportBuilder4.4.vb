@@ -123,9 +123,9 @@ Namespace Reporting
             If _runDescTable <> 0 Then
                 Call FillPageTitle(7)
                 _stageIndex = 63
-                _lowerLabel = StringTable.ReadString(1209795) & Format(_intervalStats.HypoValue, "")
-                _upperLabel = StringTable.ReadString(1209822) & Format(_intervalStats.HypoValue, "")
-                _bothLabel = StringTable.ReadString(1209849) & Format(_intervalStats.HypoValue, "")
+                _lowerLabel = StringTable.ReadString(1209795) & Format(_intervalStats.Intercept, "")
+                _upperLabel = StringTable.ReadString(1209822) & Format(_intervalStats.Intercept, "")
+                _bothLabel = StringTable.ReadString(1209849) & Format(_intervalStats.Intercept, "")
                 Call AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1209876), 0, _heResult)
                 ' This replaces the header built at the start. The range table and the rank test
                 ' table further down reuse _headerText, so when this section runs they show this
@@ -193,9 +193,9 @@ Namespace Reporting
                 Call FillPageTitle(9)
                 ' The labels are built again here because the descriptive section, which also sets
                 ' them, may be switched off.
-                _lowerLabel = StringTable.ReadString(1209795) & Format(_intervalStats.HypoValue, "")
-                _upperLabel = StringTable.ReadString(1209822) & Format(_intervalStats.HypoValue, "")
-                _bothLabel = StringTable.ReadString(1209849) & Format(_intervalStats.HypoValue, "")
+                _lowerLabel = StringTable.ReadString(1209795) & Format(_intervalStats.Intercept, "")
+                _upperLabel = StringTable.ReadString(1209822) & Format(_intervalStats.Intercept, "")
+                _bothLabel = StringTable.ReadString(1209849) & Format(_intervalStats.Intercept, "")
                 Call AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1209917), 0, _heResult)
                 Call AutoReportModule.WriteSectionList(12, 12, _sectionCount, _sectionLists)
                 Call AutoReportModule.AddFooterText(StringTable.ReadString(1209986), 0, _heResult, 0)
@@ -245,7 +245,7 @@ Namespace Reporting
                 Call ChartHelpers.PollForCancel()
                 Call AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1208181), 0, _heResult)
                 Call AutoReportModule.WriteSectionList(92, 92, _sectionCount, _sectionLists)
-                Call AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1210276) & Format(_intervalStats.HypoValue, "") & StringTable.ReadString(201514), 0, _heResult, 3)
+                Call AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1210276) & Format(_intervalStats.Intercept, "") & StringTable.ReadString(201514), 0, _heResult, 3)
                 Call AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1210432) & _t2Result.MCSamples, 0, _heResult, 3)
                 Call AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_trendValue, _trendFlag, StringTable.ReadString(437982)), 0, _heResult, 3)
 
@@ -363,11 +363,11 @@ Namespace Reporting
                         Do While alternative <> _AlternativeHypo.All
                             Select Case alternative
                                 Case _AlternativeHypo.NotEqual
-                                    _cellValues(1) = StringTable.ReadString(1210495) & Format(_intervalStats.HypoValue, "")
+                                    _cellValues(1) = StringTable.ReadString(1210495) & Format(_intervalStats.Intercept, "")
                                 Case _AlternativeHypo.LessThan
-                                    _cellValues(1) = StringTable.ReadString(1210526) & Format(_intervalStats.HypoValue, "")
+                                    _cellValues(1) = StringTable.ReadString(1210526) & Format(_intervalStats.Intercept, "")
                                 Case _AlternativeHypo.GreaterThan
-                                    _cellValues(1) = StringTable.ReadString(1210557) & Format(_intervalStats.HypoValue, "")
+                                    _cellValues(1) = StringTable.ReadString(1210557) & Format(_intervalStats.Intercept, "")
                             End Select
                             _cellValues(2) = StringTable.ReadString(999509)
                             _cellValues(3) = ""
@@ -417,11 +417,11 @@ Namespace Reporting
                         Do While alternative <> _AlternativeHypo.All
                             Select Case alternative
                                 Case _AlternativeHypo.NotEqual
-                                    _cellValues(1) = StringTable.ReadString(1210495) & Format(_intervalStats.HypoValue, "")
+                                    _cellValues(1) = StringTable.ReadString(1210495) & Format(_intervalStats.Intercept, "")
                                 Case _AlternativeHypo.LessThan
-                                    _cellValues(1) = StringTable.ReadString(1210526) & Format(_intervalStats.HypoValue, "")
+                                    _cellValues(1) = StringTable.ReadString(1210526) & Format(_intervalStats.Intercept, "")
                                 Case _AlternativeHypo.GreaterThan
-                                    _cellValues(1) = StringTable.ReadString(1210557) & Format(_intervalStats.HypoValue, "")
+                                    _cellValues(1) = StringTable.ReadString(1210557) & Format(_intervalStats.Intercept, "")
                             End Select
                             _cellValues(2) = StringTable.ReadString(761121)
                             Select Case alternative
@@ -467,11 +467,11 @@ Namespace Reporting
                         Do While alternative <> _AlternativeHypo.All
                             Select Case alternative
                                 Case _AlternativeHypo.NotEqual
-                                    _cellValues(1) = StringTable.ReadString(1210495) & Format(_intervalStats.HypoValue, "")
+                                    _cellValues(1) = StringTable.ReadString(1210495) & Format(_intervalStats.Intercept, "")
                                 Case _AlternativeHypo.LessThan
-                                    _cellValues(1) = StringTable.ReadString(1210526) & Format(_intervalStats.HypoValue, "")
+                                    _cellValues(1) = StringTable.ReadString(1210526) & Format(_intervalStats.Intercept, "")
                                 Case _AlternativeHypo.GreaterThan
-                                    _cellValues(1) = StringTable.ReadString(1210557) & Format(_intervalStats.HypoValue, "")
+                                    _cellValues(1) = StringTable.ReadString(1210557) & Format(_intervalStats.Intercept, "")
                             End Select
                             _cellValues(2) = StringTable.ReadString(999522)
                             Select Case alternative

@@ -37,8 +37,8 @@ Partial Friend NotInheritable Class ReportBuilder9
         AutoReportModule.Invoke(StringTable.ReadString(999197), 0, StringTable.ReadString(823979), 0, StringTable.ReadString(999214), 0, StringTable.ReadString(822434), 0, StringTable.ReadString(822434), 0, HeTestOptions)
         ' In the row labelled group 1 versus group 2, U, rank sum and mean come from index 2. The
         ' next row uses index 1. The same wnsigma is shown in both rows.
-        AutoReportModule.AppendValues(MannWhitneyResult.VarName(1) & StringTable.ReadString(244237) & MannWhitneyResult.VarName(2), 0, MannWhitneyResult.MannWhitneyU(2), DefaultFlag, MannWhitneyResult.SumRanks(2), DefaultFlag, MannWhitneyResult.Wnmean(2), DefaultFlag, MannWhitneyResult.wnsigma, DefaultFlag, HeTestOptions, "", 0)
-        AutoReportModule.AppendValues(MannWhitneyResult.VarName(2) & StringTable.ReadString(244237) & MannWhitneyResult.VarName(1), 0, MannWhitneyResult.MannWhitneyU(1), DefaultFlag, MannWhitneyResult.SumRanks(1), DefaultFlag, MannWhitneyResult.Wnmean(1), DefaultFlag, MannWhitneyResult.wnsigma, DefaultFlag, HeTestOptions, "", 0)
+        AutoReportModule.AppendValues(MannWhitneyResult.VarName(1) & StringTable.ReadString(244237) & MannWhitneyResult.VarName(2), 0, MannWhitneyResult.U(2), DefaultFlag, MannWhitneyResult.SumRanks(2), DefaultFlag, MannWhitneyResult.Wnmean(2), DefaultFlag, MannWhitneyResult.wnsigma, DefaultFlag, HeTestOptions, "", 0)
+        AutoReportModule.AppendValues(MannWhitneyResult.VarName(2) & StringTable.ReadString(244237) & MannWhitneyResult.VarName(1), 0, MannWhitneyResult.U(1), DefaultFlag, MannWhitneyResult.SumRanks(1), DefaultFlag, MannWhitneyResult.Wnmean(1), DefaultFlag, MannWhitneyResult.wnsigma, DefaultFlag, HeTestOptions, "", 0)
         ' The footnote reports how many tie sets there were and their multiplicity.
         AutoReportModule.AddFooterText(StringTable.ReadString(999233) + Format(MannWhitneyResult.NumTieSets) + StringTable.ReadString(999284) + Format(MannWhitneyResult.Multiplicity), 0, HeTestOptions, 0)
 
@@ -155,13 +155,13 @@ Partial Friend NotInheritable Class ReportBuilder9
                 Select Case AlternativeHypothesis
                     Case _AlternativeHypo.NotEqual
                         zProbability = MannWhitneyResult.ZProb.Both
-                        ControlItems(3) = ListSamples.FormatNumberValue(MannWhitneyResult.ZScore, CoordinateFormat)
+                        ControlItems(3) = ListSamples.FormatNumberValue(MannWhitneyResult.Z, CoordinateFormat)
                     Case _AlternativeHypo.LessThan
                         zProbability = MannWhitneyResult.ZProb.Lower
-                        ControlItems(3) = ListSamples.FormatNumberValue(MannWhitneyResult.ZScore, CoordinateFormat)
+                        ControlItems(3) = ListSamples.FormatNumberValue(MannWhitneyResult.Z, CoordinateFormat)
                     Case _AlternativeHypo.GreaterThan
                         zProbability = MannWhitneyResult.ZProb.Upper
-                        ControlItems(3) = ListSamples.FormatNumberValue(MannWhitneyResult.ZScore, CoordinateFormat)
+                        ControlItems(3) = ListSamples.FormatNumberValue(MannWhitneyResult.Z, CoordinateFormat)
                 End Select
                 ControlItems(4) = ListSamples.FormatNumberValue(zProbability, ValueFormat)
                 If zProbability <= ResidualValue Then
@@ -179,7 +179,7 @@ Partial Friend NotInheritable Class ReportBuilder9
                         zccProbability = MannWhitneyResult.zProbcc.Both
                         ' The two-sided corrected z is given the sign of the uncorrected ZScore,
                         ' so both z columns show the same direction.
-                        If MannWhitneyResult.ZScore < 0 Then
+                        If MannWhitneyResult.Z < 0 Then
                             ControlItems(3) = ListSamples.FormatNumberValue(-MannWhitneyResult.zcc.Both, CoordinateFormat)
                         Else
                             ControlItems(3) = ListSamples.FormatNumberValue(MannWhitneyResult.zcc.Both, CoordinateFormat)

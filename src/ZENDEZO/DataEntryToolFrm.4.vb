@@ -51,7 +51,7 @@ Partial Public NotInheritable Class DataEntryToolFrm
         Dim RStart, REnd, RInc As Integer
         Dim GotoRow As Integer
         Dim Filt As FilterType
-        Dim Params As ExportSettings
+        Dim Params As AppEnums.ExportSettings
         Dim FiltObsInfo As ColumnLayout
         Dim ErrorMessage As String
         Dim Success As Boolean
@@ -269,7 +269,7 @@ Partial Public NotInheritable Class DataEntryToolFrm
 
     End Sub
 
-    Private Function TryBuildFilter(ByRef Filt As FilterType, ByRef Params As ExportSettings, _
+    Private Function TryBuildFilter(ByRef Filt As FilterType, ByRef Params As AppEnums.ExportSettings, _
         ByRef FiltObsInfo As ColumnLayout) As Boolean
 
         Dim ErrorMessage As String

@@ -420,7 +420,7 @@ Partial Public NotInheritable Class GSOneMeanT
         _looks(0).N2(0) = Abs(SpecialFunctions.ToDouble2(Panels(117).V(0)))
         _looks(0).N1(kInfo) = _looks(0).N1(0)
         _looks(0).N2(kInfo) = _looks(0).N2(0)
-        Call MeanSettings.SetSigma()
+        Call MeanSettings.AllocateArrays()
 
         _looks(0).Sig1K(0) = Abs(SpecialFunctions.ToDouble2(Panels(114).V(0)))
         _looks(0).Sig2K(0) = Abs(SpecialFunctions.ToDouble2(Panels(115).V(0)))

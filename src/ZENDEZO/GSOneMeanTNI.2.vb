@@ -394,7 +394,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
 			_looks(0).N2(0) = Math.Abs(SpecialFunctions.ToDouble2(PanelObjects(117).V(0)))
 			_looks(0).N1(NumLooks) = _looks(0).N1(0)
 			_looks(0).N2(NumLooks) = _looks(0).N2(0)
-			_meanType.InitCounters()
+			_meanType.AllocateArrays()
 			_looks(0).Sig1K(0) = Math.Abs(SpecialFunctions.ToDouble2(PanelObjects(114).V(0)))
 			_looks(0).Sig2K(0) = Math.Abs(SpecialFunctions.ToDouble2(PanelObjects(115).V(0)))
 			_meanType.Sigma1(0) = Math.Abs(SpecialFunctions.ToDouble2(PanelObjects(114).V(0)))

@@ -421,7 +421,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 			_looks(0).N1(maxLooks) = _looks(0).N1(0)
 			_looks(0).N2(maxLooks) = _looks(0).N2(0)
 
-			_meanType.SetNumStages()
+			_meanType.AllocateArrays()
 			_looks(0).Sig1K(0) = Abs(SpecialFunctions.ToDouble2(PanelObjects(114).V(0)))
 			_looks(0).Sig2K(0) = Abs(SpecialFunctions.ToDouble2(PanelObjects(115).V(0)))
 

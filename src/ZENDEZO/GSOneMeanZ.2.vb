@@ -403,7 +403,7 @@ Partial Public NotInheritable Class GSOneMeanZ
         _looks(0).N1(numStages) = _looks(0).N1(0)
         _looks(0).N2(numStages) = _looks(0).N2(0)
 
-        MeanType.SaveInputValues()
+        MeanType.AllocateArrays()
 
         _looks(0).Sig1K(0) = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(114).V(0)))
         _looks(0).Sig2K(0) = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(115).V(0)))

@@ -742,7 +742,7 @@ Partial Public NotInheritable Class GSOneMeanZNI
 
             Looks(0).N2(Nstages) = Looks(0).N2(0)
 
-            _meanType.InitSigA()
+            _meanType.AllocateArrays()
             Looks(0).Sig1K(0) = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(114).V(0)))
             Looks(0).Sig2K(0) = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(115).V(0)))
             _meanType.Sigma1(0) = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(114).V(0)))

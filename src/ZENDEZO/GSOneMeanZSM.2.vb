@@ -415,7 +415,7 @@ Namespace ZENDEZO
             ' The final stage starts with the same sizes as index 0.
             Looks(0).N1(numStages) = Looks(0).N1(0)
             Looks(0).N2(numStages) = Looks(0).N2(0)
-            _meanType.RedimFitArrays()
+            _meanType.AllocateArrays()
             ' Sigmas are stored as absolute values, both in Looks(0) and in _meanType after
             ' RedimFitArrays.
             Looks(0).Sig1K(0) = Math.Abs(SpecialFunctions.ToDouble2(_panelItems(114).V(0)))

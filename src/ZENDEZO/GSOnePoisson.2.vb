@@ -416,7 +416,7 @@ Namespace ZENDEZO
             ' this point.
             Looks(0).N1(DialogPtr) = Looks(0).N1(0)
             Looks(0).N2(DialogPtr) = Looks(0).N2(0)
-            Call MeanType.UnLoadPwrTemp()
+            Call MeanType.AllocateArrays()
             ' Sig1K(0) and Sig2K(0) read indexes 69 and 74, the same indexes as Mean1Design and
             ' Mean2Design, and store their absolute values.
             Looks(0).Sig1K(0) = Abs(SpecialFunctions.ToDouble2(PanelObjects(69).V(0)))

@@ -469,7 +469,7 @@ Partial Public NotInheritable Class GSOnePoissonNI
 		' The entered ending N is also placed in the final stage's slot.
 		_looks(0).N1(StageCount) = _looks(0).N1(0)
 		_looks(0).N2(StageCount) = _looks(0).N2(0)
-		_groupMean.InitializeSampleSizes()
+		_groupMean.AllocateArrays()
 		' The same panel entries 69 and 74 that supply the design means feed both Sig1K/Sig2K and
 		' Sigma1/Sigma2, taken as absolute values.
 		_looks(0).Sig1K(0) = System.Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(69).V(0)))

@@ -467,7 +467,7 @@ Partial Public NotInheritable Class GSOnePoissonSM
             _lookTypes(0).N1(numStages) = _lookTypes(0).N1(0)
             _lookTypes(0).N2(numStages) = _lookTypes(0).N2(0)
             ' The sigma arrays must be resized before Sigma1(0) and Sigma2(0) are written.
-            _meanType.ResizeSigmaArrays()
+            _meanType.AllocateArrays()
             ' The sigma slots are filled as magnitudes from the same panel entries (69, 74) as the
             ' two design means.
             _lookTypes(0).Sig1K(0) = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(69).V(0)))

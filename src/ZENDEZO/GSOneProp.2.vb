@@ -406,7 +406,7 @@ Partial Public NotInheritable Class GSOneProp
 			_looks(0).N1(NumStgs) = _looks(0).N1(0)
 			_looks(0).N2(NumStgs) = _looks(0).N2(0)
 
-			GroupMeanSettings.InitLinkTable()
+			GroupMeanSettings.AllocateArrays()
 
 			_looks(0).Sig1K(0) = Abs(SpecialFunctions.ToDouble2(_panelObjects(69).V(0)))
 			_looks(0).Sig2K(0) = Abs(SpecialFunctions.ToDouble2(_panelObjects(74).V(0)))

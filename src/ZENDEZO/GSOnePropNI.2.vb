@@ -490,7 +490,7 @@ Namespace ZENDEZO
 			_looks(0).N1(numStages) = _looks(0).N1(0)
 			_looks(0).N2(numStages) = _looks(0).N2(0)
 
-			_meanType.ResetSigmas()
+			_meanType.AllocateArrays()
 
 			_looks(0).Sig1K(0) = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(69).V(0)))
 			_looks(0).Sig2K(0) = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(74).V(0)))

@@ -408,7 +408,7 @@ Partial Public NotInheritable Class GSOnePropSM
         _looks(0).N2(0) = Math.Abs(Reporting.SpecialFunctions.ToDouble2(_panelObjects(117).V(0)))
         _looks(0).N1(r) = _looks(0).N1(0)
         _looks(0).N2(r) = _looks(0).N2(0)
-        MeanSpec.SetNumStages()
+        MeanSpec.AllocateArrays()
         _looks(0).Sig1K(0) = Math.Abs(Reporting.SpecialFunctions.ToDouble2(_panelObjects(69).V(0)))
         _looks(0).Sig2K(0) = Math.Abs(Reporting.SpecialFunctions.ToDouble2(_panelObjects(74).V(0)))
         MeanSpec.Sigma1(0) = Math.Abs(Reporting.SpecialFunctions.ToDouble2(_panelObjects(69).V(0)))

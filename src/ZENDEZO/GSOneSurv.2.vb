@@ -452,7 +452,7 @@ Partial Public NotInheritable Class GSOneSurv
         Looks(0).N1(NumStages) = Looks(0).N1(0)
         Looks(0).N2(NumStages) = Looks(0).N2(0)
 
-        _meanResults.SetNumStages()
+        _meanResults.AllocateArrays()
 
         Looks(0).Sig1K(0) = Math.Abs(SpecialFunctions.ToDouble2(PanelObjects(69).V(0)))
         Looks(0).Sig2K(0) = Math.Abs(SpecialFunctions.ToDouble2(PanelObjects(74).V(0)))

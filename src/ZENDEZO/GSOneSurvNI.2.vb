@@ -278,7 +278,7 @@ Partial Public NotInheritable Class GSOneSurvNI
             ' Sample sizes are kept as magnitudes and copied into the last stage slot as well.
             .N1(0) = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(116).V(0))) : .N2(0) = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(117).V(0))) : .N1(NumStgs) = .N1(0) : .N2(NumStgs) = .N2(0)
         End With
-        MeanType.InitializeSigmaArrays()
+        MeanType.AllocateArrays()
         With Looks(0)
             .Sig1K(0) = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(69).V(0))) : .Sig2K(0) = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(74).V(0)))
         End With

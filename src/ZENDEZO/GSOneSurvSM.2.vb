@@ -480,7 +480,7 @@ Partial Public NotInheritable Class GSOneSurvSM
             Looks(0).N1(SmtL1) = Looks(0).N1(0)
             Looks(0).N2(SmtL1) = Looks(0).N2(0)
 
-            MeanModel.SetNumStages()
+            MeanModel.AllocateArrays()
 
             Looks(0).Sig1K(0) = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(69).V(0)))
             Looks(0).Sig2K(0) = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(74).V(0)))

@@ -392,7 +392,7 @@ Partial Public NotInheritable Class GSTwoMeans
         _looks(0).N2(0) = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(117).V(0)))
         _looks(0).N1(NumLooks) = _looks(0).N1(0)
         _looks(0).N2(NumLooks) = _looks(0).N2(0)
-        MeanType.SetNumStages()
+        MeanType.AllocateArrays()
         ' The same panel values fill both the look-0 sigmas and the MeanType sigma arrays, so the
         ' two start out equal.
         _looks(0).Sig1K(0) = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(114).V(0)))

@@ -578,7 +578,7 @@ Namespace ZENDEZO
             _looks(0).N1(numLooks) = _looks(0).N1(0)
             _looks(0).N2(numLooks) = _looks(0).N2(0)
 
-            _meanSettings.UpdateStages()
+            _meanSettings.AllocateArrays()
 
             ' The same standard deviations go into the look and into _meanSettings, so a change to
             ' one entry has to be made in both.

@@ -460,7 +460,7 @@ Partial Public NotInheritable Class GSTwoMeansT
         _looks(0).N1(stageCount) = _looks(0).N1(0)
         _looks(0).N2(stageCount) = _looks(0).N2(0)
 
-        _meanType.SetNumStages()
+        _meanType.AllocateArrays()
 
         _looks(0).Sig1K(0) = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(114).V(0)))
         _looks(0).Sig2K(0) = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(115).V(0)))

@@ -404,7 +404,7 @@ Namespace ZENDEZO
 				_looks(0).N1(NumLooks) = _looks(0).N1(0)
 				_looks(0).N2(NumLooks) = _looks(0).N2(0)
 
-				_groupMeanType.SetNumStages()
+				_groupMeanType.AllocateArrays()
 
 				_looks(0).Sig1K(0) = Abs(SpecialFunctions.ToDouble2(_panelObjects(114).V(0)))
 				_looks(0).Sig2K(0) = Abs(SpecialFunctions.ToDouble2(_panelObjects(115).V(0)))

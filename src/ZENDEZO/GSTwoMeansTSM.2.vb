@@ -383,7 +383,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
       _looks(0).N2(0) = Math.Abs(SpecialFunctions.ToDouble2(PanelObjects(117).V(0)))
       _looks(0).N1(numStages) = _looks(0).N1(0)
       _looks(0).N2(numStages) = _looks(0).N2(0)
-      MeanType.SetNumStages()
+      MeanType.AllocateArrays()
       _looks(0).Sig1K(0) = Math.Abs(SpecialFunctions.ToDouble2(PanelObjects(114).V(0)))
       _looks(0).Sig2K(0) = Math.Abs(SpecialFunctions.ToDouble2(PanelObjects(115).V(0)))
       MeanType.Sigma1(0) = Math.Abs(SpecialFunctions.ToDouble2(PanelObjects(114).V(0)))

@@ -423,7 +423,7 @@ Partial Public NotInheritable Class GSTwoPoissons
         _looks(0).N1(NumStg) = _looks(0).N1(0)
         _looks(0).N2(NumStg) = _looks(0).N2(0)
 
-        MeanType.StandSetter()
+        MeanType.AllocateArrays()
         ' The per-stage values take the absolute rate, unlike the signed design delta. For
         ' example, -2 is stored here as 2.
         _looks(0).Sig1K(0) = Abs(SpecialFunctions.ToDouble2(_panelObjects(69).V(0)))

@@ -451,7 +451,7 @@ Namespace ZENDEZO
             ' Intermediate entries are left for later steps.
             _looks(0).N1(StageCount) = _looks(0).N1(0)
             _looks(0).N2(StageCount) = _looks(0).N2(0)
-            _meanType.SetNumStages()
+            _meanType.AllocateArrays()
 
             ' Same panel items 69 and 74 that supply the two design rates.
             _looks(0).Sig1K(0) = Math.Abs(SpecialFunctions.ToDouble2(PanelObjects(69).V(0)))

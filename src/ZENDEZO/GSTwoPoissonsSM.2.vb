@@ -428,7 +428,7 @@ Partial Public NotInheritable Class GSTwoPoissonsSM
         _looks(0).N2(0) = Math.Abs(SpecialFunctions.ToDouble2(PanelObjects(117).V(0)))
         _looks(0).N1(stageTotal) = _looks(0).N1(0)
         _looks(0).N2(stageTotal) = _looks(0).N2(0)
-        _meanType.PoolInfoSigmas()
+        _meanType.AllocateArrays()
         ' These sigma entries read the same panels, 69 and 74, as Mean1Design and Mean2Design.
         _looks(0).Sig1K(0) = Math.Abs(SpecialFunctions.ToDouble2(PanelObjects(69).V(0)))
         _looks(0).Sig2K(0) = Math.Abs(SpecialFunctions.ToDouble2(PanelObjects(74).V(0)))

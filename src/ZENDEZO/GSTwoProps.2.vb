@@ -452,7 +452,7 @@ Namespace ZENDEZO
             _looks(0).N1(NumStages) = _looks(0).N1(0)
             _looks(0).N2(NumStages) = _looks(0).N2(0)
 
-            Call MeanResults.InitializeSampleSizes()
+            Call MeanResults.AllocateArrays()
 
             ' These read the same slots, 69 and 74, as Mean1Design and Mean2Design.
             _looks(0).Sig1K(0) = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(69).V(0)))

@@ -448,7 +448,7 @@ Namespace ZENDEZO
             _looks(0).N1(nStages) = _looks(0).N1(0)
             _looks(0).N2(nStages) = _looks(0).N2(0)
 
-            _meanType.SetNumStages()
+            _meanType.AllocateArrays()
 
             ' These read the same entries 69 and 74 as Mean1Design and Mean2Design.
             _looks(0).Sig1K(0) = Abs(SpecialFunctions.ToDouble2(_panelObjects(69).V(0)))

@@ -431,7 +431,7 @@ Namespace ZENDEZO
             _looks(0).N1(stageTotal) = _looks(0).N1(0)
             _looks(0).N2(stageTotal) = _looks(0).N2(0)
 
-            _meanType.CopySigmaInputs()
+            _meanType.AllocateArrays()
 
             ' Panels 69 and 74 are the same inputs read as Mean1Design and Mean2Design. Here they
             ' are taken as absolute values.

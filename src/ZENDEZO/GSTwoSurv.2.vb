@@ -503,7 +503,7 @@ Partial Public NotInheritable Class GSTwoSurv
         _looks(0).N1(numStages) = _looks(0).N1(0)
         _looks(0).N2(numStages) = _looks(0).N2(0)
 
-        _meanType.InitStageArrays()
+        _meanType.AllocateArrays()
 
         ' Items 69 and 74 are the same items read as Mean1Design and Mean2Design. Here they are
         ' taken as absolute values.

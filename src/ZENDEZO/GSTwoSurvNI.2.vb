@@ -455,7 +455,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
         _looks(0).N2(0) = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(117).V(0)))
         _looks(0).N1(numStages) = _looks(0).N1(0)
         _looks(0).N2(numStages) = _looks(0).N2(0)
-        _meanType.SetNumStages()
+        _meanType.AllocateArrays()
 
         ' This reads the same panels as Mean1Design and Mean2Design, taken as absolute values.
         _looks(0).Sig1K(0) = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(69).V(0)))

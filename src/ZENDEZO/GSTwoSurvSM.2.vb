@@ -534,7 +534,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
       _looks(0).N1(maxLooks) = _looks(0).N1(0)
       _looks(0).N2(maxLooks) = _looks(0).N2(0)
 
-      _meanSpec.InitSigmas()
+      _meanSpec.AllocateArrays()
 
       _looks(0).Sig1K(0) = Abs(SpecialFunctions.ToDouble2(_panelObjects(69).V(0)))
       _looks(0).Sig2K(0) = Abs(SpecialFunctions.ToDouble2(_panelObjects(74).V(0)))

@@ -26,38 +26,38 @@ Partial Public NotInheritable Class PrincipalComponentReport
 
         ' This must run before the row loop, because ShowProportion also sets how many middle
         ' residual columns fit.
-        If (Options.ProportionAvailable = 0) Then Options.ShowProportion = 0
+        If (Options.ProportionAvailable = 0) Then Options.Count = 0
 
-        LastColumn = Options.NumFactors
+        LastColumn = Options.ColumnCount
         ' The number of residual columns is capped at one fewer than the number of variables.
-        If (Options.NumVars - 1 < LastColumn) Then LastColumn = Options.NumVars - 1
+        If (Options.Index - 1 < LastColumn) Then LastColumn = Options.Index - 1
 
-        ReDim Partials(Options.NumVars)
+        ReDim Partials(Options.Index)
 
         ComputeCoefficients()
 
-        StdDeviation = Options.NumVars
-        DegreesFreedom = Options.NumObservations - Options.NumVars
+        StdDeviation = Options.Index
+        DegreesFreedom = Options.Kind - Options.Index
         If (DegreesFreedom > 0.0) And (StdDeviation > 0.0) Then
             ' This scales the sum of squared scores to an F value with NumVars and n-NumVars
             ' degrees of freedom. For example, n=20 and NumVars=4 give 16/76 = 0.2105.
-            Scale = (Options.NumObservations - Options.NumVars) / (Options.NumVars * (Options.NumObservations - 1.0))
+            Scale = (Options.Kind - Options.Index) / (Options.Index * (Options.Kind - 1.0))
         Else
             ' With too few observations there is no F test, so PValue is set to 1 and the row is
             ' never flagged by probability.
             Scale = 0.0
         End If
 
-        LabelLineCount = 2 + Options.NumVars
+        LabelLineCount = 2 + Options.Index
         If (LabelLineCount > 8) Then LabelLineCount = 8
-        GlobalSettings.CurrentSheetFormat.ExtraRows = 7 + Options.NumRows
+        GlobalSettings.CurrentSheetFormat.ExtraRows = 7 + Options.Order
 
         PrintedCount = 0
 
-        For PlotIndex = 1 To Options.NumRows
+        For PlotIndex = 1 To Options.Order
 
             ' A row that fails to load sets RowError and prints nothing.
-            ProcDataHelpers.LoadRowValuesOrBlank(RecordArray(PlotIndex).CurrentRow, Options.NumVars, ValueDefinitions, Data, Options.RowError)
+            ProcDataHelpers.LoadRowValuesOrBlank(RecordArray(PlotIndex).CurrentRow, Options.Index, ValueDefinitions, Data, Options.Batch)
 
             'done every 100 rows
             If (PlotIndex Mod 100 = 0) Then
@@ -67,16 +67,16 @@ Partial Public NotInheritable Class PrincipalComponentReport
                 ChartHelpers.PollForCancel()
             End If
 
-            If (Options.RowError = 0) Then
+            If (Options.Batch = 0) Then
 
                 ' Rulers are set up only once, before the first printed row.
                 If (PrintedCount = 0) Then InitPanelRulers()
 
                 PrintedCount = PrintedCount + 1
 
-                If (Options.LabelVariable.VarNo > 0) Then
+                If (Options.Value9.VarNo > 0) Then
                     sLine = ""
-                    PlotRenderer3.GetStringArgument(RecordArray(PlotIndex).CurrentRow, RecordArray(PlotIndex).CurrentRow.ToString(), Options.LabelVariable, sLine)
+                    PlotRenderer3.GetStringArgument(RecordArray(PlotIndex).CurrentRow, RecordArray(PlotIndex).CurrentRow.ToString(), Options.Value9, sLine)
                     ' An empty label falls back to the row number.
                     If (sLine = "") Then sLine = RecordArray(PlotIndex).CurrentRow.ToString()
                     Call AutoReportModule.AppendReportText(0, sLine, 0, HeaderInfo)
@@ -84,19 +84,19 @@ Partial Public NotInheritable Class PrincipalComponentReport
                     Call AutoReportModule.AppendReportText(0, RecordArray(PlotIndex).CurrentRow, DecimalPlaces, HeaderInfo)
                 End If
 
-                For VariableIndex = 1 To Options.NumVars
+                For VariableIndex = 1 To Options.Index
                     ObsValues(VariableIndex) = CDbl(Data(ValueDefinitions(VariableIndex).VarNo))
                 Next
 
                 Partials(0) = 0.0
                 ErrorSum = 0.0
 
-                For Counter = 1 To Options.NumVars
+                For Counter = 1 To Options.Index
 
                     Score = 0.0
                     SumOfProducts = 0.0
 
-                    For VariableIndex = 1 To Options.NumVars
+                    For VariableIndex = 1 To Options.Index
                         ' With correlation scaling, the standardised scores are summed. Otherwise,
                         ' SumOfProducts keeps the score in raw units.
                         Increment = (ObsValues(VariableIndex) - MeanVector(VariableIndex)) / StdErrors(VariableIndex) * CoefficientMatrix(VariableIndex, Counter)
@@ -106,7 +106,7 @@ Partial Public NotInheritable Class PrincipalComponentReport
 
                     Score = Score * Score
 
-                    If (Options.UseCorrelation = 1) Then
+                    If (Options.Mode = 1) Then
                         ErrorSum = ErrorSum + Score
                     Else
                         ErrorSum = ErrorSum + SumOfProducts * SumOfProducts
@@ -134,12 +134,12 @@ Partial Public NotInheritable Class PrincipalComponentReport
                 End If
 
                 Text = ListSamples.FormatNumberValue(ErrorSum, ReportLabel)
-                If (PValue < Options.Alpha) Then Text = Text & StringTable.ReadString(195739)
+                If (PValue < Options.Alpha8) Then Text = Text & StringTable.ReadString(195739)
                 Call AutoReportModule.AppendReportText(1, Text, DecimalPlaces, HeaderInfo)
 
                 Call AutoReportModule.AppendReportText(1, ListSamples.FormatNumberValue(PValue, StringTable.ReadString(935199)), DecimalPlaces, HeaderInfo)
 
-                If (Options.ShowProportion = 1) Then
+                If (Options.Count = 1) Then
                     Call AutoReportModule.AppendReportText(1, ListSamples.FormatNumberValue(RecordArray(PlotIndex).Proportion, StringTable.ReadString(933700)), DecimalPlaces, HeaderInfo)
                 End If
 
@@ -154,7 +154,7 @@ Partial Public NotInheritable Class PrincipalComponentReport
                         Text = ListSamples.FormatNumberValue(RunningTotal, StringTable.ReadString(933700))
                         If (RunningTotal > Threshold(VariableIndex)) Then Text = Text & StringTable.ReadString(195739)
                         Call AutoReportModule.AppendReportText(2, Text, DecimalPlaces, HeaderInfo)
-                    ElseIf (VariableIndex <= 3 - Options.ShowProportion) Then
+                    ElseIf (VariableIndex <= 3 - Options.Count) Then
                         Text = ListSamples.FormatNumberValue(RunningTotal, StringTable.ReadString(933700))
                         If (RunningTotal <= Threshold(VariableIndex) Or VariableIndex = 0) Then
                         Else
@@ -174,20 +174,20 @@ Partial Public NotInheritable Class PrincipalComponentReport
 
     Private Sub ComputeCoefficients()
 
-        ReDim Threshold(Options.NumVars)
+        ReDim Threshold(Options.Index)
         RawScore = 0.0
         NormalizedScore = 0.0
         FitStatistic = 0.0
 
         ' The loop stops at NumVars-1, so Threshold(0) and Threshold(NumVars) keep the zero from
         ' ReDim.
-        For VariableIndex = 1 To Options.NumVars - 1
+        For VariableIndex = 1 To Options.Index - 1
 
             RawScore = 0.0
             NormalizedScore = 0.0
             FitStatistic = 0.0
 
-            For Counter = VariableIndex + 1 To Options.NumVars
+            For Counter = VariableIndex + 1 To Options.Index
                 Intercept = Weights(Counter)
                 RawScore = RawScore + Intercept
                 Slope = Intercept * Intercept
@@ -203,7 +203,7 @@ Partial Public NotInheritable Class PrincipalComponentReport
                 ' This is 1 - 2*s1*s3 / (3*s2^2). For example, weights 2 and 1 give s1=3, s2=5,
                 ' s3=9, so the factor is 1 - 54/75 = 0.28.
                 ScaleFactor = 1.0 - 2.0 * RawScore / 3.0 / NormalizedScore / NormalizedScore * FitStatistic
-                UpperLimit = DistributionFunctions.NormalQuantile(Options.Alpha)
+                UpperLimit = DistributionFunctions.NormalQuantile(Options.Alpha8)
                 ' The quantile's sign is made to follow the factor's sign, so the power in the
                 ' next steps moves in the right direction.
                 If (ScaleFactor >= 0.0) Then
