@@ -1868,7 +1868,7 @@ Module CorrelationMatrixBuilder
         For x = 1 To model.NumXs
             ' Each column gets its own clone of its term's class-variable record before ClassLvl
             ' is filled for that column.
-            model.df(x).V = CType(model.Terms(model.df(x).Term).V.Clone, LogLinearModels.MLVarCCType)
+            model.df(x).V = CType(model.Terms(model.df(x).Term).V.Clone, RegressionMatrices.MLVarCCType)
         Next x
 
         For x = 1 To model.NumXs

@@ -190,7 +190,7 @@ Partial Module HistogramAxis
                 Else
                     xValue += kXStep                'Increment X position by KXStep.
                 End If
-                denData.XY(iGroup, x1).X = xValue              'Move x value to Density array.
+                denData.XY(iGroup, x1).knot = xValue              'Move x value to Density array.
 
                 kDensity(x1) = xValue - kWindow1             'Set initial low density value.
                 kDensity1(x1) = xValue + kWindow1            'Set initial high density value.
@@ -237,7 +237,7 @@ Partial Module HistogramAxis
                     ' first value above the upper bound, and c1 is clamped to the last row even
                     ' when that row is below the lower bound, so this test drops those values.
                     If ((Temp2 >= kDensity(x1)) AndAlso (Temp2 <= kDensity1(x1))) Then
-                        Temp1 = denData.XY(iGroup, x1).X     'Density Estimate X value set to temp1.
+                        Temp1 = denData.XY(iGroup, x1).knot     'Density Estimate X value set to temp1.
                         tTemp = (Temp1 - Temp2) / kWindow
                         If Abs(tTemp) < 0.5 Then
                             ' Raised cosine kernel with full width kWindow: weight 2 at the
@@ -251,22 +251,22 @@ Partial Module HistogramAxis
                         End If
                         ' Adds onto zero because the ReDim of denData.XY above clears every Y
                         ' before any group is processed.
-                        denData.XY(iGroup, x1).Y += tDen
+                        denData.XY(iGroup, x1).sdens += tDen
 
                     End If
                 Next C3
 
                 If denData.Wide = -1 Then
-                    If denData.MaxDensity < denData.XY(iGroup, x1).Y Then
-                        denData.MaxDensity = denData.XY(iGroup, x1).Y
-                        denData.MaxXDensity = denData.XY(iGroup, x1).X
+                    If denData.MaxDensity < denData.XY(iGroup, x1).sdens Then
+                        denData.MaxDensity = denData.XY(iGroup, x1).sdens
+                        denData.MaxXDensity = denData.XY(iGroup, x1).knot
                     End If
                 Else
                     If x1 = 1 Then
                         denData.DSum = 0
                     Else
-                        Temp1 = denData.XY(iGroup, x1 - 1).Y
-                        Temp2 = denData.XY(iGroup, x1).Y
+                        Temp1 = denData.XY(iGroup, x1 - 1).sdens
+                        Temp2 = denData.XY(iGroup, x1).sdens
                         If (Temp1 > Temp2) Then
                             SpecialFunctions.Swap(Temp1, Temp2)
                         End If
@@ -292,11 +292,11 @@ Partial Module HistogramAxis
                 ' From here DSum is a plain sum of the scaled heights, not an area.
                 denData.DSum = 0
                 For j1 = 1 To denData.NumDensities
-                    denData.XY(iGroup, j1).Y *= DenScale
-                    denData.DSum += denData.XY(iGroup, j1).Y
-                    If denData.MaxDensity < denData.XY(iGroup, j1).Y Then
-                        denData.MaxDensity = denData.XY(iGroup, j1).Y
-                        denData.MaxXDensity = denData.XY(iGroup, j1).X
+                    denData.XY(iGroup, j1).sdens *= DenScale
+                    denData.DSum += denData.XY(iGroup, j1).sdens
+                    If denData.MaxDensity < denData.XY(iGroup, j1).sdens Then
+                        denData.MaxDensity = denData.XY(iGroup, j1).sdens
+                        denData.MaxXDensity = denData.XY(iGroup, j1).knot
                     End If
                 Next j1
 
@@ -306,7 +306,7 @@ Partial Module HistogramAxis
                 ' raw height found in it and in earlier groups, not by its own peak.
                 If denData.MaxDensity > 0 Then
                     For k1 = 1 To denData.NumDensities   'Look at the next integer.
-                        denData.XY(iGroup, k1).Y = denData.XY(iGroup, k1).Y / denData.MaxDensity
+                        denData.XY(iGroup, k1).sdens = denData.XY(iGroup, k1).sdens / denData.MaxDensity
                     Next k1
                 End If
 
