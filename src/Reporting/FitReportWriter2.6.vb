@@ -25,7 +25,7 @@ Partial Friend NotInheritable Class FitReportWriter2
 				' Parentheses if there is scaling or shifting
 				If LabTemp <> FitType.FPT.LabTranX Then LabTemp = "(" & LabTemp & ")"
 
-				TermLab = ListSamples.BuildTransformLabel(0, FitType.FuncSym(FitType.FPT.Inn(I)), "x", LabTemp)
+				TermLab = ListSamples.ReplaceWithMode(0, FitType.FuncSym(FitType.FPT.Inn(I)), "x", LabTemp)
 				' Terms up to InnNumerLimit go to the leading part and the rest go to SimLab.
 				If I <= FitType.FPT.InnNumerLimit Then
 					If FitType.FPT.Beta(FirstRead) < 0 Then
@@ -62,7 +62,7 @@ Partial Friend NotInheritable Class FitReportWriter2
 		Next I
 		If SimLab <> "g0(x) = " Then ScaleOut = "(" & ScaleOut & " - (" & SimLab & ")"
 		FitType.Mdl = "(" & ScaleOut & ")"
-		ListSamples.TrimSpaces(FitType.Mdl, ", ")
+		ListSamples.RemoveAllOccurrences(FitType.Mdl, ", ")
 		ScaleOut = ""
 	End Sub
 	Private Sub ApplyParameterBounds(ByRef FitType As RegressionModule.CFitType)

@@ -449,6 +449,7 @@ Partial Module KMPlotFileModule
       ShadingElement = 28
       HighlightElement = 29
       AnnotationElement = 30
+      Hazard = 31
    End Enum
 
 End Module

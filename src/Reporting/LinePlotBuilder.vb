@@ -70,7 +70,7 @@ Module LinePlotBuilder
 		End Select
 		Time = 0
 		'Add origin to array of line plot's X-Y data points.
-		KMPlotFileModule.AddPoint(Time, F, FL, FU, 0, LineData)
+		KMPlotFileModule.AddDataPoint(Time, F, FL, FU, 0, LineData)
 		LastTime = Time
 		R = F
 		' NumCum starts as the group's total count across all four censor categories and drops by
@@ -91,7 +91,7 @@ Module LinePlotBuilder
 							R = F
 						End If
 						'Add 2nd data point with same x-coordinate but larger y-coordinate (higher up).
-						KMPlotFileModule.AddPoint(.Time, F, FL, FU, 0, NumCum, NumSameXValue, TotalNumber, LineData, True)
+						KMPlotFileModule.AddDataPoint(.Time, F, FL, FU, 0, NumCum, NumSameXValue, TotalNumber, LineData, True)
 						'Calculate survival probability after several failures.
 						Select Case yaxisoption
 							Case KMPlotFileModule.PlotKind.YTickMarks
@@ -105,16 +105,16 @@ Module LinePlotBuilder
 								FL = .Hazard(GroupRec.Index3).Lower
 						End Select
 						'Add 1st data point with same x-coordinate.
-						KMPlotFileModule.AddPoint(.Time, F, FL, FU, 0, NumCum, NumSameXValue, TotalNumber, LineData, True)
+						KMPlotFileModule.AddDataPoint(.Time, F, FL, FU, 0, NumCum, NumSameXValue, TotalNumber, LineData, True)
 					Else
 						NumSameXValue = CInt(NumSameXValue + .Count)
 						'Add point to line plot's X-Y data points.
 						If (.Time = LastTime) Then
 							'Add 2nd data point with same x-coordinate but larger y-coordinate (connect to original y-coordinates).
-							KMPlotFileModule.AddPoint(.Time, R, 0, 0, 1, NumCum, NumSameXValue, TotalNumber, LineData, True)
+							KMPlotFileModule.AddDataPoint(.Time, R, 0, 0, 1, NumCum, NumSameXValue, TotalNumber, LineData, True)
 						Else
 							'Add 1st data point with same x-coordinate.
-							KMPlotFileModule.AddPoint(.Time, F, 0, 0, 1, NumCum, NumSameXValue, TotalNumber, LineData, True)
+							KMPlotFileModule.AddDataPoint(.Time, F, 0, 0, 1, NumCum, NumSameXValue, TotalNumber, LineData, True)
 						End If
 					End If
 					'Update number remaining for next time point.
@@ -125,7 +125,7 @@ Module LinePlotBuilder
 		' When censoring outlasts the last failure, the final level is carried out to the last
 		' censor time. This is skipped when only the origin was added.
 		If ((GroupRec.Groups([Set]).TMaxFail < GroupRec.Groups([Set]).TMaxCensor) AndAlso (LineData.NumDataPoints > 1)) Then
-			KMPlotFileModule.AddPoint(GroupRec.Groups([Set]).TMaxCensor, F, FL, FU, 0, LineData)
+			KMPlotFileModule.AddDataPoint(GroupRec.Groups([Set]).TMaxCensor, F, FL, FU, 0, LineData)
 		End If
 		'Resize array of lineplot's X-Y data points to actual size.
 		ReDim Preserve LineData.XYData(LineData.NumDataPoints)
@@ -149,7 +149,7 @@ Module LinePlotBuilder
 			RL = CIArrays([Set], i)
 			RU = ConRegionArrays([Set], i)
 			'Add point to data array of Line Plot.
-			KMPlotFileModule.AddPoint(TArrays(0, i), R, RL, RU, 0, LineData)
+			KMPlotFileModule.AddDataPoint(TArrays(0, i), R, RL, RU, 0, LineData)
 		Next i
 		'Resize array of linplot's X-Y data points to actual size.
 		ReDim Preserve LineData.XYData(LineData.NumDataPoints)
@@ -173,7 +173,7 @@ Module LinePlotBuilder
 		For j = 1 To NumRows
 			' Layer 0 is x, 2 is the value, 1 the lower limit and 3 the upper limit, matching
 			' AddPoint's (x, y, lower, upper) order.
-			KMPlotFileModule.AddPoint(Probability(0, [Set], j), Probability(2, [Set], j), Probability(1, [Set], j), Probability(3, [Set], j), 0, LineData)
+			KMPlotFileModule.AddDataPoint(Probability(0, [Set], j), Probability(2, [Set], j), Probability(1, [Set], j), Probability(3, [Set], j), 0, LineData)
 		Next j
 		'Resize array of linplot's X-Y data points to actual size.
 		ReDim Preserve LineData.XYData(LineData.NumDataPoints)

@@ -540,8 +540,8 @@ Partial Friend NotInheritable Class LinearModelReport
       MixedModelBuilder.ParseEffectsFormula(state.RandomTerms(termIdx), state.Design.NumVars, state.Design.Mdl.Vars)
       For itemIdx As Integer = 1 To state.RandomTerms(termIdx).TermCount
         matched = 0
-        For partIdx As Integer = 1 To state.RandomTerms(termIdx).TermItems(itemIdx).ItemCount
-          If state.RandomTerms(termIdx).TermItems(itemIdx).Parts(partIdx).VarId = state.RandomTerms(termIdx).TermEnd Then
+        For partIdx As Integer = 1 To state.RandomTerms(termIdx).TermItems(itemIdx).LevelCount
+          If state.RandomTerms(termIdx).TermItems(itemIdx).Items(partIdx).ItemIndex = state.RandomTerms(termIdx).TermEnd Then
             matched = itemIdx
             Exit For
           End If

@@ -71,7 +71,7 @@ Partial Module MixedModelData
         Dim FileNumber As Integer
         Dim FilterVars() As Factors.FactorType
         Dim Fitting As Object
-        Dim FixedModel As ModelTerm
+        Dim FixedModel As LogLinearModels.MdlModelType
         Dim FixedTerm As ModelTerm
         Dim FlagsA() As Integer
         Dim FlagsB() As Integer
@@ -231,7 +231,7 @@ Partial Module MixedModelData
         Dim RValues() As Double
         Dim RandomGroups() As MxM_GrType
         Dim RandomMdl() As LogLinearModels.MdlModelType
-        Dim RandomModels() As ModelTerm
+        Dim RandomModels() As LogLinearModels.MdlModelType
         Dim RandomTerms() As ModelTerm
         Dim Repeated() As MxM_RepeatedType
         Dim RepeatedCount As Integer

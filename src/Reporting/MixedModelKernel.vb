@@ -320,7 +320,7 @@ Module MixedModelKernel
                         tIndex = tStart
                         ReDim gMat(state.GSets(gSet).NumGUDiag, state.GSets(gSet).NumGUDiag)
                         For gu = 1 To state.GSets(gSet).NumGU
-                            If state.GSets(gSet).GU(gu).NumTrms = 1 Then
+                            If state.GSets(gSet).GuidTerms(gu).NumTrms = 1 Then
                                 If state.UserEst = 0 Then
                                     value = TextBuilder.NextUniform() * state.VarScale
                                 Else
@@ -331,14 +331,14 @@ Module MixedModelKernel
                                 ' gets TransformParameter(2, 0) of that stored value, the same
                                 ' mapping the covariance bound applies.
                                 value = MixedModelBuilder.TransformParameter(2, 1, value)
-                                gid1 = state.GSets(gSet).GU(gu).Trm(1).GUid
+                                gid1 = state.GSets(gSet).GuidTerms(gu).Trm(1).GUid
                                 state.Pool(workIndex).GR(gSet).Grp(gLevel).ParmG(gid1) = value
                                 gMat(gid1, gid1) = MixedModelBuilder.TransformParameter(2, 0, value)
                             End If
                         Next
                         If state.GSets(gSet).OffDiag = 1 Then
                             For gu = 1 To state.GSets(gSet).NumGU
-                                With state.GSets(gSet).GU(gu)
+                                With state.GSets(gSet).GuidTerms(gu)
                                     If .NumTrms = 2 Then
                                         gid1 = .Trm(1).GUid
                                         gid2 = .Trm(2).GUid
@@ -529,7 +529,7 @@ Module MixedModelKernel
                             paramCount = paramStart
                             ReDim gMat(state.GSets(gSet).NumGUDiag, state.GSets(gSet).NumGUDiag)
                             For gu = 1 To state.GSets(gSet).NumGU
-                                If state.GSets(gSet).GU(gu).NumTrms = 1 Then
+                                If state.GSets(gSet).GuidTerms(gu).NumTrms = 1 Then
                                     paramCount = paramCount + 1
                                     ' Differential-evolution step. With probability CrossoverRate,
                                     ' or when this is the forced parameter, the trial value is
@@ -545,13 +545,13 @@ Module MixedModelKernel
                                         value = state.Pool(chain).GR(gSet).Grp(gLevel).ParmG(gu)
                                     End If
                                     state.Pool(0).GR(gSet).Grp(gLevel).ParmG(gu) = value
-                                    gid1 = state.GSets(gSet).GU(gu).Trm(1).GUid
+                                    gid1 = state.GSets(gSet).GuidTerms(gu).Trm(1).GUid
                                     gMat(gid1, gid1) = MixedModelBuilder.TransformParameter(2, 0, value)
                                 End If
                             Next
                             If state.GSets(gSet).OffDiag = 1 Then
                                 For gu = 1 To state.GSets(gSet).NumGU
-                                    With state.GSets(gSet).GU(gu)
+                                    With state.GSets(gSet).GuidTerms(gu)
                                         If .NumTrms = 2 Then
                                             gid1 = .Trm(1).GUid
                                             gid2 = .Trm(2).GUid

@@ -510,10 +510,10 @@ Namespace Reporting
 					Dim matchIndex As Integer
 					matchIndex = 0
 					Dim subIdx As Integer
-					For subIdx = 1 To state.ExtraTerms(termIdx).TermItems(itemIdx).ItemCount
+					For subIdx = 1 To state.ExtraTerms(termIdx).TermItems(itemIdx).LevelCount
 						' Every term item must contain the TermEnd variable, or the term is
 						' rejected.
-						If state.ExtraTerms(termIdx).TermItems(itemIdx).Items(subIdx).Id = state.ExtraTerms(termIdx).TermEnd Then
+						If state.ExtraTerms(termIdx).TermItems(itemIdx).Items(subIdx).ItemIndex = state.ExtraTerms(termIdx).TermEnd Then
 							matchIndex = itemIdx
 							Exit For
 						End If

@@ -590,9 +590,9 @@ Module ModelEstimator
 		Next k
 		' Subjects variable
 		Call ProcDataHelpers.InitializeFactors(panel(9).V(0), 0, 0, state.NumSubjectVars, state.SubjectVars)
-		state.FixedModel.TermLabel = panel(8).V(0)
-		state.FixedModel.TermIndex = NewLateBinding.LateGet(Nothing, GetType(Math), StringTable.ReadString(181927), New Object() {panel(17).V(0)}, Nothing, Nothing, Nothing)
-		state.FixedModel.TermOrder = 99
+		state.FixedTerm.TermLabel = panel(8).V(0)
+		state.FixedTerm.TermIndex = NewLateBinding.LateGet(Nothing, GetType(Math), StringTable.ReadString(181927), New Object() {panel(17).V(0)}, Nothing, Nothing, Nothing)
+		state.FixedTerm.TermOrder = 99
 
 		' Up to five random-effect slots are read, each with its own name, id and start panel
 		' index.
@@ -625,7 +625,7 @@ Module ModelEstimator
 				count = count + 1
 				' Filled slots are packed by count, so RandomModels must already hold at least as
 				' many entries as there are non-empty names.
-				With state.RandomModels(count)
+				With state.RandomTerms(count)
 					.TermLabel = effectName   'name of random effect
 					.TermEnd = groupingFactors(1).Var.VarNo 'grouping variable for the random effect
 					Call SpecParser.ParseIndexList(0, panel(idIdx).V(0), GlobalSettings.FirstRowIndex, numIndexes, indexes, False, "")
@@ -762,35 +762,35 @@ Module ModelEstimator
 
 		'end repeated statement
 		'get model information
-		Call MixedModelBuilder.ParseEffectsFormula(state.FixedModel, state.Design.NumVars, state.Design.Mdl.Vars)
+		Call MixedModelBuilder.ParseEffectsFormula(state.FixedTerm, state.Design.NumVars, state.Design.Mdl.Vars)
 		' ParseEffectsFormula reports errors through TermName, and a non-empty name means the
 		' formula failed.
-		If Len(state.FixedModel.TermName) > 0 Then
-			state.ErrorMessage = state.FixedModel.TermName
+		If Len(state.FixedTerm.TermName) > 0 Then
+			state.ErrorMessage = state.FixedTerm.TermName
 			Exit Sub
 		End If
 		For k = 1 To state.NumRandom
 			'find the variable for the random effects
-			Call MixedModelBuilder.ParseEffectsFormula(state.RandomModels(k), state.Design.NumVars, state.Design.Mdl.Vars)
+			Call MixedModelBuilder.ParseEffectsFormula(state.RandomTerms(k), state.Design.NumVars, state.Design.Mdl.Vars)
 
-			For term = 1 To state.RandomModels(k).TermCount
+			For term = 1 To state.RandomTerms(k).TermCount
 
 				found = 0
 				' Every term of a random model must contain a part whose VarIndex equals TermEnd.
-				For part = 1 To state.RandomModels(k).TermItems(term).NumParts
-					If state.RandomModels(k).TermItems(term).Parts(part).VarIndex = state.RandomModels(k).TermEnd Then 'find the variable
+				For part = 1 To state.RandomTerms(k).TermItems(term).LevelCount
+					If state.RandomTerms(k).TermItems(term).Items(part).ItemIndex = state.RandomTerms(k).TermEnd Then 'find the variable
 						found = term
 						Exit For
 					End If
 				Next part
 
 				If found = 0 Then
-					state.ErrorMessage = StringTable.ReadString(1114174) & CStr(term) & StringTable.ReadString(1234085) & state.RandomModels(k).TermLabel & StringTable.ReadString(1234130)
+					state.ErrorMessage = StringTable.ReadString(1114174) & CStr(term) & StringTable.ReadString(1234085) & state.RandomTerms(k).TermLabel & StringTable.ReadString(1234130)
 					Exit Sub
 				End If
 			Next term
-			If Len(state.RandomModels(k).TermName) > 0 Then
-				state.ErrorMessage = state.RandomModels(k).TermName
+			If Len(state.RandomTerms(k).TermName) > 0 Then
+				state.ErrorMessage = state.RandomTerms(k).TermName
 				Exit Sub
 			End If
 		Next k

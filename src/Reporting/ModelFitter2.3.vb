@@ -62,7 +62,7 @@ Partial Friend NotInheritable Class ModelFitter2
 				If TermBuffer <> StringTable.ReadString(306732) Then
 					TermBuffer = StringTable.ReadString(37525) & TermBuffer & StringTable.ReadString(37224)
 				End If
-				TermText = ListSamples.BuildTransformLabel(0, TermNames(Fit.FPT.Inn(TermIndex)), StringTable.ReadString(4258), TermBuffer)
+				TermText = ListSamples.ReplaceWithMode(0, TermNames(Fit.FPT.Inn(TermIndex)), StringTable.ReadString(4258), TermBuffer)
 				' Labels(1) is the leading label, so terms start at slot 2. Terms 6–10 restart
 				' numbering, so term 7 gets number 2.
 				If TermIndex <= 5 Then

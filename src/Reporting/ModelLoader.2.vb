@@ -411,7 +411,7 @@ Partial Friend NotInheritable Class ModelLoader
 
         ProcDataHelpers.InitializeFactors(PanelIn(9).V(0), 0, 0, Cntl.IterMethod, Cntl.BasicIterMethod)
 
-        Cntl.FixedModel.TermIndex = CInt(NewLateBinding.LateGet(Nothing, GetType(Math), StringTable.ReadString(181927), New Object() {PanelIn(17).V(0)}, Nothing, Nothing, Nothing))
+        Cntl.FixedTerm.TermIndex = CInt(NewLateBinding.LateGet(Nothing, GetType(Math), StringTable.ReadString(181927), New Object() {PanelIn(17).V(0)}, Nothing, Nothing, Nothing))
 
         Txx = ""
         ' Element 0 is the count panel (27 or 28), and elements 1..6 repeat the CovCols and XCols
@@ -421,9 +421,9 @@ Partial Friend NotInheritable Class ModelLoader
         ' Any exception from model setup or alias replacement becomes one fixed message, and the
         ' exception detail is dropped.
         Try
-            ModelBuilder2.SetupModelWithIndices(PanelIn, 1, 1, CovIdx, XIdx, 167, 8, 169, 100, Txx, Cntl.FixedModel.TermOrder)
+            ModelBuilder2.SetupModelWithIndices(PanelIn, 1, 1, CovIdx, XIdx, 167, 8, 169, 100, Txx, Cntl.FixedTerm.TermOrder)
             Txx = SpecParser.ReplaceAliases(Txx)
-            Cntl.FixedModel.TermLabel = Txx
+            Cntl.FixedTerm.TermLabel = Txx
         Catch ex As Exception
             Cntl.ErrMsg = StringTable.ReadString(1233947)
             Exit Sub
@@ -567,9 +567,9 @@ Partial Friend NotInheritable Class ModelLoader
 
         ' ParseEffectsFormula reports problems through TermName, so any text there is treated as
         ' the error.
-        MixedModelBuilder.ParseEffectsFormula(Cntl.FixedModel, Cntl.VarSpec.NumVars, Cntl.VarSpec.Mdl.Vars)
-        If Len(Cntl.FixedModel.TermName) > 0 Then
-            Cntl.ErrMsg = Cntl.FixedModel.TermName
+        MixedModelBuilder.ParseEffectsFormula(Cntl.FixedTerm, Cntl.VarSpec.NumVars, Cntl.VarSpec.Mdl.Vars)
+        If Len(Cntl.FixedTerm.TermName) > 0 Then
+            Cntl.ErrMsg = Cntl.FixedTerm.TermName
             Exit Sub
         End If
 
@@ -583,8 +583,8 @@ Partial Friend NotInheritable Class ModelLoader
             ' Otherwise the item number is reported.
             For iItem = 1 To Cntl.RandomTerms(iTerm).TermCount
                 iFound = 0
-                For iVarItem = 1 To Cntl.RandomTerms(iTerm).TermItems(iItem).NumItems
-                    If Cntl.RandomTerms(iTerm).TermItems(iItem).Items(iVarItem).VarIndex = Cntl.RandomTerms(iTerm).TermEnd Then
+                For iVarItem = 1 To Cntl.RandomTerms(iTerm).TermItems(iItem).LevelCount
+                    If Cntl.RandomTerms(iTerm).TermItems(iItem).Items(iVarItem).ItemIndex = Cntl.RandomTerms(iTerm).TermEnd Then
                         iFound = iItem
                         Exit For
                     End If

@@ -21,7 +21,7 @@ Partial Friend NotInheritable Class NonlinearFitter2
                 If CurrentTerm <> Fit.FPT.LabTranX Then
                     CurrentTerm = StringTable.ReadString(37525) & CurrentTerm & StringTable.ReadString(37224)
                 End If
-                TermSuffix = ListSamples.BuildTransformLabel(0, TermNames(Fit.FPT.Inn(ParamIndex)), StringTable.ReadString(4258), CurrentTerm)
+                TermSuffix = ListSamples.ReplaceWithMode(0, TermNames(Fit.FPT.Inn(ParamIndex)), StringTable.ReadString(4258), CurrentTerm)
                 ' The sign is carried by the joining text, so the coefficient is written as its
                 ' absolute value.
                 If Fit.FPT.Beta(OuterIndex) < 0 Then
@@ -38,7 +38,7 @@ Partial Friend NotInheritable Class NonlinearFitter2
             End If
         Next
         ResultText = StringTable.ReadString(37525) & BetaText & StringTable.ReadString(37224)
-        ListSamples.TrimSpaces(ResultText, StringTable.ReadString(50523))
+        ListSamples.RemoveAllOccurrences(ResultText, StringTable.ReadString(50523))
         BetaText = ""
     End Sub
 

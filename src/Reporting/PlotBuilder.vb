@@ -30,7 +30,7 @@ Module PlotBuilder
         InitPoolSubjects(state.Xpool)
         InitPoolSubjects(state.Zpool)
         ' Pool starts empty here; BuildGroupScatterPlot later reads one record per group from it.
-        state.Pool = New DataSession
+        state.SubjectFile = New DataSession
     End Sub
 
     ''' <summary>
@@ -311,12 +311,12 @@ Module PlotBuilder
 
         ' Pool is read sequentially, one SData record per group in group order, so it must be
         ' rewound first.
-        state.Pool.Seek(0, SeekOrigin.Begin)
+        state.SubjectFile.Seek(0, SeekOrigin.Begin)
         Dim gp As Integer  'group
         Dim sub_group As Integer   'sub_group
         For gp = 1 To state.NumGroups
             ' Yi in this record is indexed by the item number within the current group.
-            state.Pool.ReadObject(SData(0))
+            state.SubjectFile.ReadObject(SData(0))
             For sub_group = 1 To state.Groups(gp).NumItems
                 Dim vi As Double
                 If state.XVar.Var.VarNo > 0 Then   'the factor has an X

@@ -109,7 +109,7 @@ Module WeibullCalculations
         ReDim Preserve LineData.XYData(0)
         ' Any other plot kind starts from 0 with zero limits.
         Select Case PlotType
-            Case KMPlotFileModule.PlotKind.Survival2
+            Case KMPlotFileModule.PlotKind.SurvivalCurve
                 Y = 1.0
                 YL(3) = 1.0
                 YL(1) = 1.0
@@ -137,7 +137,7 @@ Module WeibullCalculations
                     ' step of the curve.
                     KMPlotFileModule.AddDataPoint(Row(I).Time, Y, YL(1), YL(3), 0, SumCount, Censored, CensCount, LineData, True)
                     Select Case PlotType
-                        Case KMPlotFileModule.PlotKind.Survival2
+                        Case KMPlotFileModule.PlotKind.SurvivalCurve
                             Y = Row(I).SurvivalCL(State.Index3).Value
                             YL(3) = Row(I).SurvivalCL(State.Index3).Upper
                             YL(1) = Row(I).SurvivalCL(State.Index3).Lower

@@ -38,13 +38,13 @@ Partial Module MacroRunner
         Dim ResultsPathName As String
         Dim IndexArray(0) As Integer
 
-        Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Kind
+        Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileType
             Case ImportSpecParser.TokenKind.Format1
                 ' Items(1) to Items(ItemCount) are joined into one line of output.
-                Dim Min As Integer = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Dim Min As Integer = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 Text = ""
                 For Index = 1 To Min
-                    Dim PieceText As String = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(Index))
+                    Dim PieceText As String = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(Index))
                     If Index = 1 Then
                         Text = PieceText
                     Else
@@ -71,7 +71,7 @@ Partial Module MacroRunner
                 ' Only the first item's type decides the layout. Types 1 and 2 apply the tabs to
                 ' the paragraph before writing, and types 3 and 4 write without them. Any other
                 ' type writes nothing and leaves ImportVarCount unchanged.
-                Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1).ItemType
+                Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1).Position
                     Case 1, 2
                         AutoReportModule.ApplyTabsToParagraph(ruler, document)
                         AutoReportModule.SetValues(Text, 0, document)
@@ -83,7 +83,7 @@ Partial Module MacroRunner
 
             Case ImportSpecParser.TokenKind.Format2
                 ' CustomEncoding is taken from Items(1) as text, without trimming.
-                GlobalSettings.CurrentSheetSettings.CustomEncoding = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1))
+                GlobalSettings.CurrentSheetSettings.CustomEncoding = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1))
 
             ' This kind is accepted and does nothing.
             Case ImportSpecParser.TokenKind.Format5
@@ -93,7 +93,7 @@ Partial Module MacroRunner
 
                 ' Items(1) names the label. A lookup result of 0 or less leaves RecordId
                 ' unchanged, so an unknown label is not an error.
-                VarName = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1))
+                VarName = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1))
                 Index = ImportSpecParser.LookupRoundedValue(VarName)
                 If Index > 0 Then
                     GlobalSettings.CurrentSheetSettings.RecordId = Index
@@ -104,19 +104,19 @@ Partial Module MacroRunner
 
                 ' Layout of this statement: Items(1) is the left operand, Items(2) the operator
                 ' name, Items(3) the right operand and Items(4) the target label.
-                Name1Operator = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(2).Name
+                Name1Operator = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(2).Text
                 ' Item types 1 and 3 are read as numbers, and their text form is built from the
                 ' number. Types 2 and 4 are read as text and get a number only when the text is
                 ' numeric, else 0. A text operand stays flagged as text (2) even when it holds
                 ' digits, and that flag decides the comparison mode below. Any other item type
                 ' leaves both forms unset.
-                Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1).ItemType
+                Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1).Position
                     Case 1, 3
-                        NumberOperand1 = ImportSpecParser.GetNumericValue(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1))
+                        NumberOperand1 = ImportSpecParser.GetNumericValue(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1))
                         StringOperand1 = Trim(CStr(NumberOperand1))
                         Name1ItemType = 1
                     Case 2, 4
-                        StringOperand1 = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1))
+                        StringOperand1 = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1))
                         If IsNumeric(StringOperand1) Then
                             NumberOperand1 = CDbl(StringOperand1)
                         Else
@@ -125,13 +125,13 @@ Partial Module MacroRunner
                         Name1ItemType = 2
                 End Select
 
-                Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(3).ItemType
+                Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(3).Position
                     Case 1, 3
-                        NumberOperand2 = ImportSpecParser.GetNumericValue(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(3))
+                        NumberOperand2 = ImportSpecParser.GetNumericValue(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(3))
                         StringOperand2 = Trim(CStr(NumberOperand2))
                         Name2ItemType = 1
                     Case 2, 4
-                        StringOperand2 = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(3))
+                        StringOperand2 = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(3))
                         If IsNumeric(StringOperand2) Then
                             NumberOperand2 = CDbl(StringOperand2)
                         Else
@@ -199,38 +199,38 @@ Partial Module MacroRunner
                 ' 0 or less leaves RecordId unchanged, so an unknown label is not an error.
                 If ok <> 0 Then
                     Dim VarName As String
-                    VarName = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(4))
+                    VarName = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(4))
                     Index = ImportSpecParser.LookupRoundedValue(VarName)
                     If Index > 0 Then
                         GlobalSettings.CurrentSheetSettings.RecordId = Index
                     End If
                 End If
 
-                Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1).ItemType
+                Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1).Position
                     Case 3
-                        GlobalSettings.CurrentSheetSettings.Macros(Index).Items(1).Value = NumberOperand
+                        GlobalSettings.CurrentSheetSettings.Macros(Index).Arguments(1).Weight = NumberOperand
 
                     Case 4
-                        GlobalSettings.CurrentSheetSettings.Macros(Index).Items(1).StringValue = Text
+                        GlobalSettings.CurrentSheetSettings.Macros(Index).Arguments(1).Unit = Text
                 End Select
 
             Case ImportSpecParser.TokenKind.Format9
                 ' Items(1) names the target variable, Items(2) is the prompt and Items(3) the
                 ' default. Prompt and default are read even when the variable is unknown, but then
                 ' no dialog is shown.
-                Index = ImportSpecParser.FindNameIndex(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1).Name)
+                Index = ImportSpecParser.FindNameIndex(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1).Text)
 
                 Dim InputPrompt As String
-                InputPrompt = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(2))
+                InputPrompt = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(2))
 
                 Dim DefaultStr As String
 
-                DefaultStr = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(3))
+                DefaultStr = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(3))
 
                 If Index > 0 Then
                     ZENDEZO.InputBoxFrm.ShowInputBox(InputPrompt, DefaultStr, InputText)
                     Text = InputText
-                    Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1).ItemType
+                    Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1).Position
                         Case 3
                             ' CInt turns True from IsNumeric into -1, so the test is for any
                             ' nonzero result. Non-numeric input stores 0 as the value but keeps
@@ -240,20 +240,20 @@ Partial Module MacroRunner
                             Else
                                 NumberOperand = 0
                             End If
-                            GlobalSettings.CurrentSheetSettings.Macros(Index).Items(1).Value = NumberOperand
-                            GlobalSettings.CurrentSheetSettings.Macros(Index).Items(1).StringValue = Text
+                            GlobalSettings.CurrentSheetSettings.Macros(Index).Arguments(1).Weight = NumberOperand
+                            GlobalSettings.CurrentSheetSettings.Macros(Index).Arguments(1).Unit = Text
 
                         ' Both variable types end with the same value and text; only the order of
                         ' the two assignments differs.
                         Case 4
-                            GlobalSettings.CurrentSheetSettings.Macros(Index).Items(1).StringValue = Text
+                            GlobalSettings.CurrentSheetSettings.Macros(Index).Arguments(1).Unit = Text
 
                             If CInt(IsNumeric(Text)) <> 0 Then
                                 NumberOperand = CDbl(Text)
                             Else
                                 NumberOperand = 0
                             End If
-                            GlobalSettings.CurrentSheetSettings.Macros(Index).Items(1).Value = NumberOperand
+                            GlobalSettings.CurrentSheetSettings.Macros(Index).Arguments(1).Weight = NumberOperand
                     End Select
                 End If
 
@@ -262,14 +262,14 @@ Partial Module MacroRunner
 
             Case ImportSpecParser.TokenKind.Format10
                 Dim Min As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 ' At least one item, the file path, is required.
                 If Min < 1 Then
-                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
                 Dim PathAndFile As String
-                PathAndFile = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1)))
+                PathAndFile = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1)))
 
                 DataFileOpener.OpenFile(PathAndFile, True)
 
@@ -281,7 +281,7 @@ Partial Module MacroRunner
                 Dim l As Integer
                 ' CInt of the item text throws for non-numeric text and rounds fractions half to
                 ' even, so "12.5" gives 12.
-                l = CInt(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1)))
+                l = CInt(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1)))
 
                 AppHost.ActiveDataFactory.GetDataWindow().Left = l
                 GlobalSettings.LastOutputForm.Left = l
@@ -316,7 +316,7 @@ Partial Module MacroRunner
             Case ImportSpecParser.TokenKind.Format16
                 Dim t As Integer
                 ' Same rules as the left position above, applied to the top.
-                t = CInt(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1)))
+                t = CInt(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1)))
 
                 AppHost.ActiveDataFactory.GetDataWindow().Top = t
                 GlobalSettings.LastOutputForm.Top = t
@@ -345,7 +345,7 @@ Partial Module MacroRunner
                 Next
 
             Case ImportSpecParser.TokenKind.Format20
-                GlobalSettings.CurrentSheetSettings.Extension = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1))
+                GlobalSettings.CurrentSheetSettings.Extension = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1))
                 With GlobalSettings.CurrentSheetSettings
                     ' RewritePathPrefix runs before trimming, so the length test below sees the
                     ' rewritten, trimmed path.
@@ -365,7 +365,7 @@ Partial Module MacroRunner
                             .LoadWorkbookFile(True)
                         End With
                     Else
-                        Err.Description = StringTable.ReadString(517820) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text & StringTable.ReadString(199413)
+                        Err.Description = StringTable.ReadString(517820) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName & StringTable.ReadString(199413)
                         Err.Description &= StringTable.ReadString(1425126) & ListSamples.Quote(GlobalSettings.CurrentSheetSettings.Extension, False) & StringTable.ReadString(520708)
                         Err.Raise(33000)
                     End If
@@ -381,12 +381,12 @@ Partial Module MacroRunner
 
             Case ImportSpecParser.TokenKind.Format22
                 Dim Min As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 If Min < 1 Then
-                    Err.Description = StringTable.ReadString(1425173) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1425173) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
-                GlobalSettings.CurrentSheetSettings.Extension = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1))
+                GlobalSettings.CurrentSheetSettings.Extension = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1))
                 With GlobalSettings.CurrentSheetSettings
                     .Extension = StoragePaths.RewritePathPrefix(0, .Extension)
                 End With
@@ -401,7 +401,7 @@ Partial Module MacroRunner
                 ' Any other text leaves protection off.
                 If Min >= 2 Then
                     Dim Password As String
-                    Password = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(2)))
+                    Password = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(2)))
                     Dim SplitData(0) As String
                     Dim SplitItemCount As Integer
                     SplitItemCount = SeriesModule.SplitByAnyChar(Password, StringTable.ReadString(78222), SplitData)
@@ -426,7 +426,7 @@ Partial Module MacroRunner
                 ' recognized for writing.
                 If Min >= 3 Then
                     Dim WritePassword As String
-                    WritePassword = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(3)))
+                    WritePassword = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(3)))
 
                     Dim SplitData(0) As String
                     Dim SplitItemCount As Integer
@@ -452,7 +452,7 @@ Partial Module MacroRunner
                 ' A True differences flag from LoadWorkbook becomes a script error, raised after
                 ' the load has already run.
                 If differences Then
-                    Err.Description = StringTable.ReadString(517820) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text & StringTable.ReadString(199413)
+                    Err.Description = StringTable.ReadString(517820) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName & StringTable.ReadString(199413)
                     Err.Description &= StringTable.ReadString(1425216) & ListSamples.Quote(GlobalSettings.CurrentSheetSettings.Extension, False) & StringTable.ReadString(1425275)
                     Err.Raise(33000)
                 End If
@@ -460,11 +460,11 @@ Partial Module MacroRunner
 
             Case ImportSpecParser.TokenKind.Format23
                 Dim Min As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 ' At least two items are required. LoadImportOptions fills LoadedFileInfo, and the
                 ' active form gets a Clone of it before loading.
                 If Min < 2 Then
-                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
                 ImportSpecParser.LoadImportOptions(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId), LoadedFileInfo)
@@ -474,9 +474,9 @@ Partial Module MacroRunner
 
             Case ImportSpecParser.TokenKind.Format24
                 Dim Min As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 If Min < 2 Then
-                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
                 ' Export layout: Items(1) is the path and Items(2) the file name. Items(3) and
@@ -484,9 +484,9 @@ Partial Module MacroRunner
                 ' statement. Items(5) onward are options that depend on the file type.
                 Dim PathAndFile As String
                 Dim FileName As String
-                PathAndFile = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1)))
+                PathAndFile = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1)))
 
-                FileName = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(2)))
+                FileName = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(2)))
 
                 ' Name is resized to indexes 0 to 10, and every slot is filled with the same
                 ' string before ParseFileInfo runs.
@@ -507,7 +507,7 @@ Partial Module MacroRunner
                 ' creating it, raises, and nothing is exported.
                 If Not (PathHelper.DirectoryExists(FileInfo.Directory)) Then
                     Dim Prompt As String
-                    Prompt = StringTable.ReadString(517820) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text & StringTable.ReadString(199413)
+                    Prompt = StringTable.ReadString(517820) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName & StringTable.ReadString(199413)
                     Prompt = Prompt & StringTable.ReadString(1425460) & ListSamples.Quote(FileInfo.Directory, False) & StringTable.ReadString(1425596)
                     If Windows.Forms.MessageBox.Show(Prompt, StringTable.ReadString(1425772), Windows.Forms.MessageBoxButtons.YesNo, Windows.Forms.MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                         Try
@@ -529,7 +529,7 @@ Partial Module MacroRunner
                 GlobalSettings.CurrentDataSetInfo.WriteProtection = AppEnums.DefaultChoice.Off
                 If Min >= 3 Then
                     Dim Password As String
-                    Password = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(3)))
+                    Password = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(3)))
                     Dim SplitData(0) As String
                     Dim SplitItemCount As Integer
                     SplitItemCount = SeriesModule.SplitByAnyChar(Password, StringTable.ReadString(78222), SplitData)
@@ -551,7 +551,7 @@ Partial Module MacroRunner
 
                 If Min >= 4 Then
                     Dim WritePassword As String
-                    WritePassword = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(4)))
+                    WritePassword = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(4)))
 
                     Dim SplitData(0) As String
                     Dim SplitItemCount As Integer
@@ -582,7 +582,7 @@ Partial Module MacroRunner
                         FileInfo.LinesPerObs = 0
                         If Min >= 5 Then
                             Dim s As String
-                            s = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(5)))
+                            s = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(5)))
 
                             ' Delimiter keywords are matched in upper case, so their case in the
                             ' script does not matter. Any other text becomes the delimiter as
@@ -607,7 +607,7 @@ Partial Module MacroRunner
                         End If
                         If Min >= 6 Then
                             Dim s As String
-                            s = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(6)))
+                            s = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(6)))
                             ' The header flag is True only for a number that CInt turns into 1, or
                             ' for the keyword. "2" and "0" both give False, and "1.4" gives True
                             ' because CInt rounds it to 1.
@@ -623,7 +623,7 @@ Partial Module MacroRunner
                             Dim s As String
                             ' Unlike the other options, the missing-value text is not trimmed, so
                             ' leading or trailing spaces stay in the indicator.
-                            s = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(7))
+                            s = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(7))
                             Select Case UCase(s)
                                 Case StringTable.ReadString(520902), StringTable.ReadString(520913)
                                     FileInfo.MissingIndicator = StringTable.ReadString(50523)
@@ -633,7 +633,7 @@ Partial Module MacroRunner
                         End If
                         If Min >= 8 Then
                             Dim s As String
-                            s = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(8)))
+                            s = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(8)))
 
                             Select Case UCase(s)
                                 Case StringTable.ReadString(519860)
@@ -645,7 +645,7 @@ Partial Module MacroRunner
                             End Select
                         End If
                         If Min >= 9 Then
-                            FileInfo.LinesPerObs = CInt(SpecialFunctions.ParseDouble(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(9))))
+                            FileInfo.LinesPerObs = CInt(SpecialFunctions.ParseDouble(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(9))))
                             ' A negative count from the script is clamped to 0. CInt rounds halves
                             ' to even, so 2.5 becomes 2 and 3.5 becomes 4.
                             If FileInfo.LinesPerObs < 0 Then
@@ -660,7 +660,7 @@ Partial Module MacroRunner
                         FileInfo.LinesPerObs = 0
                         If Min >= 5 Then
                             Dim s As String
-                            s = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(5)))
+                            s = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(5)))
 
                             If IsNumeric(s) Then
                                 FileInfo.ExportVarNames = CInt(s) = 1
@@ -672,7 +672,7 @@ Partial Module MacroRunner
                         End If
                         If Min >= 6 Then
                             Dim s As String
-                            s = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(6))
+                            s = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(6))
                             Select Case UCase(s)
                                 Case StringTable.ReadString(520902), StringTable.ReadString(520913)
                                     FileInfo.MissingIndicator = StringTable.ReadString(50523)
@@ -682,7 +682,7 @@ Partial Module MacroRunner
                         End If
                         If Min >= 7 Then
                             Dim s As String
-                            s = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(7)))
+                            s = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(7)))
 
                             Select Case UCase(s)
                                 Case StringTable.ReadString(519860)
@@ -694,7 +694,7 @@ Partial Module MacroRunner
                             End Select
                         End If
                         If Min >= 8 Then
-                            FileInfo.LinesPerObs = CInt(SpecialFunctions.ParseDouble(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(8))))
+                            FileInfo.LinesPerObs = CInt(SpecialFunctions.ParseDouble(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(8))))
                             If FileInfo.LinesPerObs < 0 Then
                                 FileInfo.LinesPerObs = 0
                             End If
@@ -706,7 +706,7 @@ Partial Module MacroRunner
                         FileInfo.TextBetween = ""
                         FileInfo.LinesPerObs = 0
                         If Min >= 5 Then
-                            FileInfo.FixedTextFileFormat = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(5)))
+                            FileInfo.FixedTextFileFormat = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(5)))
                         End If
                         ' A fixed-width export needs a format text. An absent or blank Items(5)
                         ' raises.
@@ -716,7 +716,7 @@ Partial Module MacroRunner
                         End If
                         If Min >= 6 Then
                             Dim s As String
-                            s = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(6)))
+                            s = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(6)))
                             If IsNumeric(s) Then
                                 FileInfo.ExportVarNames = CInt(s) = 1
                             ElseIf UCase(s) = StringTable.ReadString(428217) Then
@@ -727,7 +727,7 @@ Partial Module MacroRunner
                         End If
                         If Min >= 7 Then
                             Dim s As String
-                            s = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(7))
+                            s = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(7))
                             Select Case UCase(s)
                                 Case StringTable.ReadString(520902), StringTable.ReadString(520913)
                                     FileInfo.MissingIndicator = StringTable.ReadString(50523)
@@ -736,7 +736,7 @@ Partial Module MacroRunner
                             End Select
                         End If
                         If Min >= 8 Then
-                            FileInfo.LinesPerObs = CInt(SpecialFunctions.ParseDouble(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(8))))
+                            FileInfo.LinesPerObs = CInt(SpecialFunctions.ParseDouble(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(8))))
                             If FileInfo.LinesPerObs < 0 Then
                                 FileInfo.LinesPerObs = 0
                             End If
@@ -746,13 +746,13 @@ Partial Module MacroRunner
                         FileInfo.TableBaseName = StringTable.ReadString(65128)
                         ' A width of 0 or less falls back to the default of 20.
                         If Min >= 5 Then
-                            FileInfo.MinTextFieldWidth = CInt(SpecialFunctions.ParseDouble(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(5))))
+                            FileInfo.MinTextFieldWidth = CInt(SpecialFunctions.ParseDouble(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(5))))
                             If FileInfo.MinTextFieldWidth <= 0 Then
                                 FileInfo.MinTextFieldWidth = 20
                             End If
                         End If
                         If Min >= 6 Then
-                            FileInfo.TableBaseName = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(6)))
+                            FileInfo.TableBaseName = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(6)))
                         End If
                         ' A blank table name falls back to the default base name.
                         If FileInfo.TableBaseName = "" Then
@@ -767,7 +767,7 @@ Partial Module MacroRunner
                         FileInfo.ExtraTextFields = 5
                         FileInfo.ExtraTextFieldLength = 25
                         If Min >= 5 Then
-                            FileInfo.NumEmptyAddOnVars = CInt(SpecialFunctions.ParseDouble(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(5))))
+                            FileInfo.NumEmptyAddOnVars = CInt(SpecialFunctions.ParseDouble(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(5))))
                             ' Zero empty add-on variables is accepted, and only a negative count
                             ' restores the default of 10. The other three settings also reject 0.
                             If FileInfo.NumEmptyAddOnVars < 0 Then
@@ -775,19 +775,19 @@ Partial Module MacroRunner
                             End If
                         End If
                         If Min >= 6 Then
-                            FileInfo.TextFieldLength = CInt(SpecialFunctions.ParseDouble(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(6))))
+                            FileInfo.TextFieldLength = CInt(SpecialFunctions.ParseDouble(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(6))))
                             If FileInfo.TextFieldLength <= 0 Then
                                 FileInfo.TextFieldLength = 10
                             End If
                         End If
                         If Min >= 7 Then
-                            FileInfo.ExtraTextFields = CInt(SpecialFunctions.ParseDouble(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(7))))
+                            FileInfo.ExtraTextFields = CInt(SpecialFunctions.ParseDouble(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(7))))
                             If FileInfo.ExtraTextFields <= 0 Then
                                 FileInfo.ExtraTextFields = 5
                             End If
                         End If
                         If Min >= 8 Then
-                            FileInfo.ExtraTextFieldLength = CInt(SpecialFunctions.ParseDouble(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(8))))
+                            FileInfo.ExtraTextFieldLength = CInt(SpecialFunctions.ParseDouble(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(8))))
                             If FileInfo.ExtraTextFieldLength <= 0 Then
                                 FileInfo.ExtraTextFieldLength = 25
                             End If
@@ -803,12 +803,12 @@ Partial Module MacroRunner
 
             Case ImportSpecParser.TokenKind.Format25
                 Dim Min As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 Text = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Tokens(2)
                 ' Exactly one item is required. The command number is read from Tokens(2), not
                 ' from Items, and CInt throws if that token is not numeric.
                 If Min <> 1 Then
-                    Err.Description = StringTable.ReadString(1426069) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1426069) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
                 Dim CommandNo As Integer
@@ -833,9 +833,9 @@ Partial Module MacroRunner
                     Next
                 End With
                 Dim Min As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 If Min < 1 Then
-                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
                 ' Up to three sort keys are read from pairs of items: (1,2), (3,4) and (5,6). A
@@ -845,13 +845,13 @@ Partial Module MacroRunner
                 For Index = 1 To 6 Step 2
                     If Min >= Index Then
                         GlobalSettings.CurrentSheetSettings.EndColumn += 1
-                        CellText = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(Index))
+                        CellText = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(Index))
 
                         GlobalSettings.CurrentSheetSettings.ImportVar(GlobalSettings.CurrentSheetSettings.EndColumn) = ParseIntegerOrRaise(CellText)
                     End If
                     If Min >= Index + 1 Then
                         Dim OrderText As String
-                        OrderText = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(Index + 1))
+                        OrderText = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(Index + 1))
                         If IsNumeric(OrderText) Then
                             ' CInt rounds, so "0.4" gives 0 and a False flag, while "0.6" gives 1
                             ' and True. Any nonzero result means True.
@@ -860,7 +860,7 @@ Partial Module MacroRunner
                         Else
                             ' A flag text that is not numeric stops the statement before any undo
                             ' action is created.
-                            Err.Description = StringTable.ReadString(1426104) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text & StringTable.ReadString(1426155) & CellText & StringTable.ReadString(1426202) & ListSamples.Quote(OrderText, False) & StringTable.ReadString(201514)
+                            Err.Description = StringTable.ReadString(1426104) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName & StringTable.ReadString(1426155) & CellText & StringTable.ReadString(1426202) & ListSamples.Quote(OrderText, False) & StringTable.ReadString(201514)
                             Err.Raise(33000)
                         End If
                     End If
@@ -873,17 +873,17 @@ Partial Module MacroRunner
 
             Case ImportSpecParser.TokenKind.Format27
                 Dim Min As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 If Min < 3 Then
-                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
                 CellValue.VarNo = ParseIntegerOrRaise("")
-                CellValue.Row = CInt(ImportSpecParser.GetNumericValue(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(2)))
+                CellValue.Row = CInt(ImportSpecParser.GetNumericValue(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(2)))
                 ' Row 0 is rejected. The numeric item is rounded by CInt first, so 0.4 also
                 ' becomes row 0 and is rejected.
                 If CellValue.Row = 0 Then
-                    Err.Description = StringTable.ReadString(1426269) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1426269) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
                 ' The cell is read as text. The result is stored into the variable named by
@@ -891,50 +891,50 @@ Partial Module MacroRunner
                 ' numeric.
                 CellValue.InternalType = ZENDEZO.Enums._InternalType.Text
                 Text = CStr(ProcDataHelpers.GetSheetValue(CellValue))
-                Index = ImportSpecParser.FindNameIndex(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(3).Name)
+                Index = ImportSpecParser.FindNameIndex(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(3).Text)
                 If Index > 0 Then
-                    Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(3).ItemType
+                    Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(3).Position
                         Case 3
                             If CInt(IsNumeric(Text)) <> 0 Then
                                 NumberOperand = CDbl(Text)
                             Else
                                 NumberOperand = 0
                             End If
-                            GlobalSettings.CurrentSheetSettings.Macros(Index).Items(1).Value = NumberOperand
-                            GlobalSettings.CurrentSheetSettings.Macros(Index).Items(1).StringValue = Text
+                            GlobalSettings.CurrentSheetSettings.Macros(Index).Arguments(1).Weight = NumberOperand
+                            GlobalSettings.CurrentSheetSettings.Macros(Index).Arguments(1).Unit = Text
 
                         Case 4
-                            GlobalSettings.CurrentSheetSettings.Macros(Index).Items(1).StringValue = Text
+                            GlobalSettings.CurrentSheetSettings.Macros(Index).Arguments(1).Unit = Text
                             If CInt(IsNumeric(Text)) <> 0 Then
                                 NumberOperand = CDbl(Text)
                             Else
                                 NumberOperand = 0
                             End If
-                            GlobalSettings.CurrentSheetSettings.Macros(Index).Items(1).Value = NumberOperand
-                            GlobalSettings.CurrentSheetSettings.Macros(Index).Items(1).StringValue = Text
+                            GlobalSettings.CurrentSheetSettings.Macros(Index).Arguments(1).Weight = NumberOperand
+                            GlobalSettings.CurrentSheetSettings.Macros(Index).Arguments(1).Unit = Text
                     End Select
                 End If
 
             Case ImportSpecParser.TokenKind.Format28
                 Dim Min As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 If Min < 4 Then
-                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
                 Dim ColumnNo As Integer
                 Dim FirstRow As Integer
                 Dim LastRow As Integer
                 ColumnNo = ParseIntegerOrRaise("")
-                FirstRow = CInt(ImportSpecParser.GetNumericValue(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(2)))
-                LastRow = CInt(ImportSpecParser.GetNumericValue(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(3)))
+                FirstRow = CInt(ImportSpecParser.GetNumericValue(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(2)))
+                LastRow = CInt(ImportSpecParser.GetNumericValue(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(3)))
                 ' Rows are checked before any change is made. A first row of 0, or a first row
                 ' after the last, raises. Rows 3 to 7 give a Size of 5.
                 If FirstRow = 0 Or FirstRow > LastRow Then
-                    Err.Description = StringTable.ReadString(1426326) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1426326) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
-                CellText = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(4))
+                CellText = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(4))
                 FillInfo.Statistic = AppEnums.FillKind.Count
                 FillInfo.Unit = CellText
                 FillInfo.Digits = 1
@@ -948,7 +948,7 @@ Partial Module MacroRunner
                 ' The column number is one-based, while the spread's Columns collection starts at
                 ' 0, hence the minus one. A locked column raises before the fill is queued.
                 If AppHost.ActiveDataFactory.GetActiveForm().Sheet.Columns(FillInfo.Counts(FillInfo.Count) - 1).Locked Then
-                    Err.Description = StringTable.ReadString(1426385) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text & StringTable.ReadString(1426452) & CStr(FillInfo.Counts(1)) & StringTable.ReadString(1426481)
+                    Err.Description = StringTable.ReadString(1426385) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName & StringTable.ReadString(1426452) & CStr(FillInfo.Counts(1)) & StringTable.ReadString(1426481)
                     Err.Raise(33000)
                 End If
                 ' The fill goes through the undo manager, so it can be undone.
@@ -957,9 +957,9 @@ Partial Module MacroRunner
 
             Case ImportSpecParser.TokenKind.Format31
                 Dim Min As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 If Min < 2 Then
-                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
                 Dim ColumnNo As Integer
@@ -969,73 +969,73 @@ Partial Module MacroRunner
                 ' result is stored in the variable named by Items(2), as a number and as trimmed
                 ' text. Only variable types 3 and 4 receive it.
                 LastRow = ProcDataHelpers.FindLastFilledRow(ColumnNo, GlobalSettings.LastRowIndex)
-                Index = ImportSpecParser.FindNameIndex(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(2).Name)
+                Index = ImportSpecParser.FindNameIndex(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(2).Text)
                 If Index > 0 Then
-                    Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(2).ItemType
+                    Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(2).Position
                         Case 3, 4
-                            GlobalSettings.CurrentSheetSettings.Macros(Index).Items(1).Value = LastRow
-                            GlobalSettings.CurrentSheetSettings.Macros(Index).Items(1).StringValue = Trim(CStr(LastRow))
+                            GlobalSettings.CurrentSheetSettings.Macros(Index).Arguments(1).Weight = LastRow
+                            GlobalSettings.CurrentSheetSettings.Macros(Index).Arguments(1).Unit = Trim(CStr(LastRow))
                     End Select
                 End If
 
             Case ImportSpecParser.TokenKind.Format32
                 Dim Min As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 If Min < 2 Then
-                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
 
                 Dim PathAndFile As String
                 Dim FileName As String
-                PathAndFile = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1)))
+                PathAndFile = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1)))
                 FileName = ""
                 ' FileName is cleared before the call. NumofItem, read after it, is the count
                 ' stored into the variable named by Items(2).
                 SpecParser.ParseIndexList(0, PathAndFile, GlobalSettings.FirstRowIndex, NumofItem, IndexArray, False, FileName)
-                Index = ImportSpecParser.FindNameIndex(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(2).Name)
+                Index = ImportSpecParser.FindNameIndex(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(2).Text)
                 If Index > 0 Then
-                    Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(2).ItemType
+                    Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(2).Position
                         Case 3, 4
-                            GlobalSettings.CurrentSheetSettings.Macros(Index).Items(1).Value = NumofItem
-                            GlobalSettings.CurrentSheetSettings.Macros(Index).Items(1).StringValue = Trim(CStr(NumofItem))
+                            GlobalSettings.CurrentSheetSettings.Macros(Index).Arguments(1).Weight = NumofItem
+                            GlobalSettings.CurrentSheetSettings.Macros(Index).Arguments(1).Unit = Trim(CStr(NumofItem))
                     End Select
                 End If
                 Windows.Forms.Application.DoEvents()
 
             Case ImportSpecParser.TokenKind.Format33
                 Dim Min As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 If Min < 3 Then
-                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
                 Dim PathAndFile As String
                 Dim FileName As String
-                PathAndFile = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1)))
+                PathAndFile = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1)))
                 FileName = ""
                 SpecParser.ParseIndexList(0, PathAndFile, GlobalSettings.FirstRowIndex, NumofItem, IndexArray, False, FileName)
                 Dim Row As Integer
-                Row = CInt(ImportSpecParser.GetNumericValue(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(2)))
+                Row = CInt(ImportSpecParser.GetNumericValue(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(2)))
                 Dim VarNo As Integer
-                VarNo = ImportSpecParser.FindNameIndex(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(3).Name)
+                VarNo = ImportSpecParser.FindNameIndex(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(3).Text)
                 ' The requested row must be from 1 to NumofItem. Otherwise the variable is left
                 ' unchanged and no error is raised. Rows are one-based, so row 1 reads
                 ' IndexArray(1).
                 If Row > 0 And Row <= NumofItem Then
-                    Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(3).ItemType
+                    Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(3).Position
                         Case 3, 4
-                            GlobalSettings.CurrentSheetSettings.Macros(VarNo).Items(1).Value = IndexArray(Row)
-                            GlobalSettings.CurrentSheetSettings.Macros(VarNo).Items(1).StringValue = Trim(CStr(IndexArray(Row)))
+                            GlobalSettings.CurrentSheetSettings.Macros(VarNo).Arguments(1).Weight = IndexArray(Row)
+                            GlobalSettings.CurrentSheetSettings.Macros(VarNo).Arguments(1).Unit = Trim(CStr(IndexArray(Row)))
                     End Select
                 End If
                 Windows.Forms.Application.DoEvents()
 
             Case ImportSpecParser.TokenKind.Format29
                 Dim Min As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 If Min < 1 Then
-                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
                 Dim RowCount As Integer
@@ -1043,40 +1043,40 @@ Partial Module MacroRunner
                 ' number and as trimmed text. Unknown names and variables of other types are left
                 ' unchanged.
                 RowCount = ProcDataHelpers.GetNonEmptyRowCount()
-                Index = ImportSpecParser.FindNameIndex(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1).Name)
+                Index = ImportSpecParser.FindNameIndex(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1).Text)
                 If Index > 0 Then
-                    Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1).ItemType
+                    Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1).Position
                         Case 3, 4
-                            GlobalSettings.CurrentSheetSettings.Macros(Index).Items(1).Value = RowCount
-                            GlobalSettings.CurrentSheetSettings.Macros(Index).Items(1).StringValue = Trim(CStr(RowCount))
+                            GlobalSettings.CurrentSheetSettings.Macros(Index).Arguments(1).Weight = RowCount
+                            GlobalSettings.CurrentSheetSettings.Macros(Index).Arguments(1).Unit = Trim(CStr(RowCount))
                     End Select
                 End If
 
             Case ImportSpecParser.TokenKind.Format30
                 Dim Min As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 If Min < 1 Then
-                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
                 Dim ColumnCount As Integer
                 ' Same rules as the row count above, applied to non-empty columns.
                 ColumnCount = ProcDataHelpers.GetNonEmptyColumnCount()
-                Index = ImportSpecParser.FindNameIndex(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1).Name)
+                Index = ImportSpecParser.FindNameIndex(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1).Text)
                 If Index > 0 Then
-                    Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1).ItemType
+                    Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1).Position
                         Case 3, 4
-                            GlobalSettings.CurrentSheetSettings.Macros(Index).Items(1).Value = ColumnCount
-                            GlobalSettings.CurrentSheetSettings.Macros(Index).Items(1).StringValue = Trim(CStr(ColumnCount))
+                            GlobalSettings.CurrentSheetSettings.Macros(Index).Arguments(1).Weight = ColumnCount
+                            GlobalSettings.CurrentSheetSettings.Macros(Index).Arguments(1).Unit = Trim(CStr(ColumnCount))
                     End Select
                 End If
 
             Case ImportSpecParser.TokenKind.Format34
                 'FileRenameColumn
                 Dim Min As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 If Min < 2 Then
-                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
                 Dim ColumnNo As Integer
@@ -1086,7 +1086,7 @@ Partial Module MacroRunner
                 ' the other fields are written back as they were. The SettingKey passed to the
                 ' action differs by property.
                 ProcDataHelpers.ReadVarInfoFromActiveSheet(AppEnums.SettingKey.Minus1, ColumnNo, VarInfo)
-                VarInfo.Name = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(2)))
+                VarInfo.Name = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(2)))
                 Dim PropertyUndo As New RangeUndoAction(AppEnums.SettingKey.Zero, ColumnNo, VarInfo)
                 AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.UndoManager.PerformUndoAction(PropertyUndo)
                 Windows.Forms.Application.DoEvents()
@@ -1094,15 +1094,15 @@ Partial Module MacroRunner
             Case ImportSpecParser.TokenKind.Format35
                 'FileRenameLabel
                 Dim Min As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 If Min < 2 Then
-                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
                 Dim ColumnNo As Integer
                 ColumnNo = ParseIntegerOrRaise("")
                 ProcDataHelpers.ReadVarInfoFromActiveSheet(AppEnums.SettingKey.Minus1, ColumnNo, VarInfo)
-                VarInfo.Label = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(2)))
+                VarInfo.Label = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(2)))
                 Dim PropertyUndo As New RangeUndoAction(AppEnums.SettingKey.Zero, ColumnNo, VarInfo)
                 AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.UndoManager.PerformUndoAction(PropertyUndo)
                 Windows.Forms.Application.DoEvents()
@@ -1110,15 +1110,15 @@ Partial Module MacroRunner
             Case ImportSpecParser.TokenKind.Format36
                 'FileRenameType
                 Dim Min As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 If Min < 2 Then
-                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
                 Dim ColumnNo As Integer
                 ColumnNo = ParseIntegerOrRaise("")
                 ProcDataHelpers.ReadVarInfoFromActiveSheet(AppEnums.SettingKey.Minus1, ColumnNo, VarInfo)
-                VarInfo.DataType = ProcDataHelpers.ParseDataType(Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(2))))
+                VarInfo.DataType = ProcDataHelpers.ParseDataType(Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(2))))
                 Dim PropertyUndo As New RangeUndoAction(AppEnums.SettingKey.Two, ColumnNo, VarInfo)
                 AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.UndoManager.PerformUndoAction(PropertyUndo)
                 Windows.Forms.Application.DoEvents()
@@ -1126,15 +1126,15 @@ Partial Module MacroRunner
             Case ImportSpecParser.TokenKind.Format37
                 'FileRenameFormat
                 Dim Min As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 If Min < 2 Then
-                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
                 Dim ColumnNo As Integer
                 ColumnNo = ParseIntegerOrRaise("")
                 ProcDataHelpers.ReadVarInfoFromActiveSheet(AppEnums.SettingKey.Minus1, ColumnNo, VarInfo)
-                VarInfo.Format = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(2)))
+                VarInfo.Format = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(2)))
                 Dim PropertyUndo As New RangeUndoAction(AppEnums.SettingKey.Two, ColumnNo, VarInfo)
                 AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.UndoManager.PerformUndoAction(PropertyUndo)
                 Windows.Forms.Application.DoEvents()
@@ -1142,9 +1142,9 @@ Partial Module MacroRunner
             Case ImportSpecParser.TokenKind.Format38
                 'FileRenameValueLabel
                 Dim Min As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 If Min < 2 Then
-                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
                 Dim ColumnNo As Integer
@@ -1153,7 +1153,7 @@ Partial Module MacroRunner
                 ' The item text is trimmed, and one string-table sequence is replaced by another
                 ' before storing. The value order, transform, filter and grouping path statements
                 ' do the same.
-                VarInfo.ValueLabel = Replace(Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(2))), StringTable.ReadString(201028), StringTable.ReadString(388185))
+                VarInfo.ValueLabel = Replace(Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(2))), StringTable.ReadString(201028), StringTable.ReadString(388185))
 
                 Dim PropertyUndo As New RangeUndoAction(AppEnums.SettingKey.Four, ColumnNo, VarInfo)
                 AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.UndoManager.PerformUndoAction(PropertyUndo)
@@ -1162,15 +1162,15 @@ Partial Module MacroRunner
             Case ImportSpecParser.TokenKind.Format39
                 'FileRenameValueOrder
                 Dim Min As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 If Min < 2 Then
-                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
                 Dim ColumnNo As Integer
                 ColumnNo = ParseIntegerOrRaise("")
                 ProcDataHelpers.ReadVarInfoFromActiveSheet(AppEnums.SettingKey.Minus1, ColumnNo, VarInfo)
-                VarInfo.ValueOrder = Replace(Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(2))), StringTable.ReadString(201028), StringTable.ReadString(388185))
+                VarInfo.ValueOrder = Replace(Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(2))), StringTable.ReadString(201028), StringTable.ReadString(388185))
 
                 Dim PropertyUndo As New RangeUndoAction(AppEnums.SettingKey.Five, ColumnNo, VarInfo)
                 AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.UndoManager.PerformUndoAction(PropertyUndo)
@@ -1179,15 +1179,15 @@ Partial Module MacroRunner
             Case ImportSpecParser.TokenKind.Format40
                 'FileRenameTransform
                 Dim Min As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 If Min < 2 Then
-                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
                 Dim ColumnNo As Integer
                 ColumnNo = ParseIntegerOrRaise("")
                 ProcDataHelpers.ReadVarInfoFromActiveSheet(AppEnums.SettingKey.Minus1, ColumnNo, VarInfo)
-                VarInfo.Transform = Replace(Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(2))), StringTable.ReadString(201028), StringTable.ReadString(388185))
+                VarInfo.Transform = Replace(Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(2))), StringTable.ReadString(201028), StringTable.ReadString(388185))
                 Dim PropertyUndo As New RangeUndoAction(AppEnums.SettingKey.Six, ColumnNo, VarInfo)
                 AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.UndoManager.PerformUndoAction(PropertyUndo)
                 Windows.Forms.Application.DoEvents()
@@ -1195,28 +1195,28 @@ Partial Module MacroRunner
             Case ImportSpecParser.TokenKind.Format41
                 'FileRenameNote
                 Dim Min As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 If Min < 2 Then
-                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
                 Dim ColumnNo As Integer
                 ColumnNo = ParseIntegerOrRaise("")
                 ProcDataHelpers.ReadVarInfoFromActiveSheet(AppEnums.SettingKey.Minus1, ColumnNo, VarInfo)
-                VarInfo.Note = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(2)))
+                VarInfo.Note = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(2)))
                 Dim PropertyUndo As New RangeUndoAction(AppEnums.SettingKey.Seven, ColumnNo, VarInfo)
                 AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.UndoManager.PerformUndoAction(PropertyUndo)
                 Windows.Forms.Application.DoEvents()
 
             Case ImportSpecParser.TokenKind.Format42
                 Dim Min As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 If Min < 1 Then
-                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
                 Dim FilterText As String
-                FilterText = Replace(Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1))), StringTable.ReadString(201028), StringTable.ReadString(388185))
+                FilterText = Replace(Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1))), StringTable.ReadString(201028), StringTable.ReadString(388185))
                 FilterEvaluator.ParseFilterText(FilterText, FilterInfo)
                 ' The filter action also receives whether grouping is active on the active form.
                 Dim FilterAction As New FilterUndoAction2(FilterInfo, AppHost.ActiveDataFactory.GetActiveForm()._groupByDefinition.IsActive)
@@ -1224,13 +1224,13 @@ Partial Module MacroRunner
 
             Case ImportSpecParser.TokenKind.Format43
                 Dim Min As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 If Min < 1 Then
-                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
                 Dim ReplaceValues As String
-                ReplaceValues = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1)))
+                ReplaceValues = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1)))
                 Dim Value As Integer
                 ' Switch parsing shared by several statements. A number is True when CInt of it is
                 ' nonzero, the keyword from the string table is True, and any other text is False.
@@ -1247,13 +1247,13 @@ Partial Module MacroRunner
 
             Case ImportSpecParser.TokenKind.Format44
                 Dim Min As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 If Min < 1 Then
-                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
                 Dim VarNames As String
-                VarNames = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1)))
+                VarNames = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1)))
                 Dim Value As Integer
                 If IsNumeric(VarNames) Then
                     Value = CInt(VarNames)
@@ -1266,13 +1266,13 @@ Partial Module MacroRunner
 
             Case ImportSpecParser.TokenKind.Format45
                 Dim Min As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 If Min < 1 Then
-                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
                 Dim ReplaceWhiteSpace As String
-                ReplaceWhiteSpace = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1)))
+                ReplaceWhiteSpace = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1)))
                 Dim Value As Integer
                 If IsNumeric(ReplaceWhiteSpace) Then
                     Value = CInt(ReplaceWhiteSpace)
@@ -1291,14 +1291,14 @@ Partial Module MacroRunner
 
             Case ImportSpecParser.TokenKind.Format47
                 Dim Min As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 If Min < 1 Then
-                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
 
                 Dim PathAndFile As String
-                PathAndFile = Replace(Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1))), StringTable.ReadString(201028), StringTable.ReadString(388185))
+                PathAndFile = Replace(Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1))), StringTable.ReadString(201028), StringTable.ReadString(388185))
 
                 ' Grouping is applied first, so the column list it fills can be recorded in the
                 ' undo entry together with the item text.
@@ -1307,14 +1307,14 @@ Partial Module MacroRunner
 
             Case ImportSpecParser.TokenKind.Format48
                 Dim Min As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 If Min < 1 Then
-                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
 
                 Dim GroupByLabel As String
-                GroupByLabel = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1)))
+                GroupByLabel = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1)))
 
                 Dim Value As Integer
                 If IsNumeric(GroupByLabel) Then
@@ -1328,15 +1328,15 @@ Partial Module MacroRunner
 
             Case ImportSpecParser.TokenKind.Format49
                 Dim Min As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 If Min < 2 Then
-                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
                 Dim ColumnNo As Integer
                 ColumnNo = ParseIntegerOrRaise("")
                 ProcDataHelpers.ReadVarInfoFromActiveSheet(AppEnums.SettingKey.Minus1, ColumnNo, VarInfo)
-                VarInfo.GroupBy = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(2)))
+                VarInfo.GroupBy = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(2)))
                 Dim PropertyUndo As New RangeUndoAction(AppEnums.SettingKey.Eight, ColumnNo, VarInfo)
                 AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.UndoManager.PerformUndoAction(PropertyUndo)
                 Windows.Forms.Application.DoEvents()
@@ -1348,7 +1348,7 @@ Partial Module MacroRunner
                 'If End
                 ImportSpecParser.ResolveCellValue(1, 2, IfDepth, ElseFlag)
                 If Not ImportSpecParser.TrySelectMacro(IfDepth) Then
-                    Err.Description = StringTable.ReadString(517820) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text & StringTable.ReadString(199413)
+                    Err.Description = StringTable.ReadString(517820) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName & StringTable.ReadString(199413)
                     Err.Description &= StringTable.ReadString(1426683)
                     Err.Raise(33000)
                 End If
@@ -1372,7 +1372,7 @@ Partial Module MacroRunner
                 ' is skipped.
                 If ElseFlag = 0 Then
                     If Not ImportSpecParser.TrySelectMacro(IfDepth) Then
-                        Err.Description = StringTable.ReadString(517820) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text & StringTable.ReadString(199413)
+                        Err.Description = StringTable.ReadString(517820) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName & StringTable.ReadString(199413)
                         Err.Description &= StringTable.ReadString(1426683)
                         Err.Raise(33000)
                     End If
@@ -1416,7 +1416,7 @@ Partial Module MacroRunner
                 'IfEnd
                 ImportSpecParser.ResolveCellValue(1, 2, IfDepth, ElseFlag)
                 If Not ImportSpecParser.TrySelectMacro(IfDepth) Then
-                    Err.Description = StringTable.ReadString(517820) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text & StringTable.ReadString(199413)
+                    Err.Description = StringTable.ReadString(517820) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName & StringTable.ReadString(199413)
                     Err.Description &= StringTable.ReadString(1426683)
                     Err.Raise(33000)
                 End If
@@ -1428,13 +1428,13 @@ Partial Module MacroRunner
                 ' This statement runs only when ElseFlag is 1 and is rejected otherwise. Items(2)
                 ' sets Suffix, and the optional Items(3) sets Encoding.
                 If ElseFlag = 1 Then
-                    If GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount < 2 Then
-                        Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    If GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount < 2 Then
+                        Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                         Err.Raise(33000)
                     End If
-                    GlobalSettings.CurrentSheetSettings.Suffix = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(2))
-                    If GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount >= 3 Then
-                        GlobalSettings.CurrentSheetSettings.Encoding = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(3))
+                    GlobalSettings.CurrentSheetSettings.Suffix = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(2))
+                    If GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount >= 3 Then
+                        GlobalSettings.CurrentSheetSettings.Encoding = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(3))
                     End If
                     ' When Items(3) is absent, an Encoding left by an earlier statement is kept.
                     ' The name built from Suffix, the current date and the current time is used
@@ -1453,7 +1453,7 @@ Partial Module MacroRunner
                         ' A False return from the panel's save raises, with the suffix quoted in
                         ' the message.
                         If Not (GlobalSettings.OpenPanels(IfDepth).MacroSaveSettingsFile()) Then
-                            Err.Description = StringTable.ReadString(517820) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text & StringTable.ReadString(199413)
+                            Err.Description = StringTable.ReadString(517820) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName & StringTable.ReadString(199413)
                             Err.Description &= StringTable.ReadString(1426779) & ListSamples.Quote(GlobalSettings.CurrentSheetSettings.Suffix, False) & StringTable.ReadString(1425275)
                             Err.Raise(33000)
                         End If
@@ -1461,7 +1461,7 @@ Partial Module MacroRunner
                     Windows.Forms.Application.DoEvents()
 
                 Else
-                    Err.Description = StringTable.ReadString(1426862) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1426862) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
 
@@ -1471,7 +1471,7 @@ Partial Module MacroRunner
                 Dim Exists As Boolean
                 Exists = ImportSpecParser.TrySelectMacro(IfDepth)
                 If Not (ImportSpecParser.TrySelectMacro(IfDepth)) Then
-                    Err.Description = StringTable.ReadString(517820) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text & StringTable.ReadString(199413)
+                    Err.Description = StringTable.ReadString(517820) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName & StringTable.ReadString(199413)
                     Err.Description &= StringTable.ReadString(1426683)
                     Err.Raise(33000)
                 End If
@@ -1485,8 +1485,8 @@ Partial Module MacroRunner
             ' Items(3) onward are the option texts.
             Case ImportSpecParser.TokenKind.Format56
                 'Option
-                If GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount < 3 Then
-                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                If GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount < 3 Then
+                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 Else
                     ImportSpecParser.ResolveCellValue(1, 2, IfDepth, ElseFlag)
@@ -1497,18 +1497,18 @@ Partial Module MacroRunner
                         GlobalSettings.CurrentSheetSettings.Width = IfDepth
                         If IfDepth >= 1 And IfDepth <= GlobalSettings.MaxProcedureCount Then
                             Dim Row As Integer
-                            Row = CInt(ImportSpecParser.GetNumericValue(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(2)))
+                            Row = CInt(ImportSpecParser.GetNumericValue(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(2)))
 
                             GlobalSettings.CurrentSheetSettings.Version = Row
                             ' ValueLabels is sized to the item count, which is two more than the
                             ' number of labels copied, so it always has room. For five items,
                             ' Flags ends at 3 and ValueLabels(1) to ValueLabels(3) hold Items(3)
                             ' to Items(5).
-                            ReDim GlobalSettings.CurrentSheetSettings.ValueLabels(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount)
+                            ReDim GlobalSettings.CurrentSheetSettings.ValueLabels(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount)
                             GlobalSettings.CurrentSheetSettings.Flags = 0
-                            For k = 3 To GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                            For k = 3 To GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                                 GlobalSettings.CurrentSheetSettings.Flags += 1
-                                Text = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(k))
+                                Text = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(k))
                                 GlobalSettings.CurrentSheetSettings.ValueLabels(GlobalSettings.CurrentSheetSettings.Flags) = Text
                             Next
                             Windows.Forms.Application.DoEvents()
@@ -1521,14 +1521,14 @@ Partial Module MacroRunner
             Case ImportSpecParser.TokenKind.Format70
                 'PAGEFILE
                 Dim Min As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 If Min < 1 Then
-                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
                 ' Index is set to 1 around the save of the output page and back to 0 afterwards.
                 GlobalSettings.CurrentSheetSettings.Index = 1
-                GlobalSettings.CurrentSheetSettings.Format = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1))
+                GlobalSettings.CurrentSheetSettings.Format = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1))
                 Dim PathAndFile As String
                 Dim FileName As String
                 PathAndFile = GlobalSettings.CurrentSheetSettings.Format
@@ -1539,7 +1539,7 @@ Partial Module MacroRunner
                 PathHelper.SplitPath(PathAndFile, PathName, FileName)
                 If Not (PathHelper.DirectoryExists(PathName)) Then
                     Dim Prompt As String
-                    Prompt = StringTable.ReadString(517820) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text & StringTable.ReadString(199413)
+                    Prompt = StringTable.ReadString(517820) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName & StringTable.ReadString(199413)
                     Prompt = Prompt & StringTable.ReadString(1426897) & ListSamples.Quote(PathName, False) & StringTable.ReadString(1425596)
                     If Windows.Forms.MessageBox.Show(Prompt, StringTable.ReadString(1425772), Windows.Forms.MessageBoxButtons.YesNo, Windows.Forms.MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                         Try
@@ -1571,7 +1571,7 @@ Partial Module MacroRunner
                 Dim Min As Integer
                 Dim NewFileName As String
                 Dim k As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 NewFileName = StringTable.ReadString(279400)
                 ' With at least one item, the print mode comes from Tokens(2), and CInt throws if
                 ' that token is not numeric. A mode of 0, or no item at all, prints every page
@@ -1605,18 +1605,18 @@ Partial Module MacroRunner
             Case ImportSpecParser.TokenKind.Format74
                 'PAGEFILE2
                 Dim Min As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 If Min < 1 Then
-                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
-                GlobalSettings.CurrentSheetSettings.Caption = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1))
+                GlobalSettings.CurrentSheetSettings.Caption = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1))
                 ' The file is opened only when IsEmptyName returns nonzero. A zero result raises
                 ' with the name quoted.
                 If PathHelper.IsEmptyName(GlobalSettings.CurrentSheetSettings.Caption) <> 0 Then
                     GlobalSettings.ActiveOutputForm.FileOpen(GlobalSettings.CurrentSheetSettings.Caption, True)
                 Else
-                    Err.Description = StringTable.ReadString(517820) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text & StringTable.ReadString(199413)
+                    Err.Description = StringTable.ReadString(517820) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName & StringTable.ReadString(199413)
                     Err.Description &= StringTable.ReadString(1427041) & ListSamples.Quote(GlobalSettings.CurrentSheetSettings.Caption, False) & StringTable.ReadString(520708)
                     Err.Raise(33000)
                 End If
@@ -1624,12 +1624,12 @@ Partial Module MacroRunner
             Case ImportSpecParser.TokenKind.Format75
                 'PAGERESULTSFILE
                 Dim Min As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 If Min < 1 Then
-                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text
+                    Err.Description = StringTable.ReadString(1425091) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName
                     Err.Raise(33000)
                 End If
-                GlobalSettings.CurrentSheetSettings.Caption = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1))
+                GlobalSettings.CurrentSheetSettings.Caption = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1))
                 Dim PathAndFile As String
                 Dim FileName As String
                 PathAndFile = GlobalSettings.CurrentSheetSettings.Caption
@@ -1639,7 +1639,7 @@ Partial Module MacroRunner
                 PathHelper.SplitPath(PathAndFile, ResultsPathName, FileName)
                 If Not (PathHelper.DirectoryExists(ResultsPathName)) Then
                     Dim Prompt As String
-                    Prompt = StringTable.ReadString(517820) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Text & StringTable.ReadString(199413)
+                    Prompt = StringTable.ReadString(517820) & GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).FileName & StringTable.ReadString(199413)
                     Prompt = Prompt & StringTable.ReadString(1427092) & ListSamples.Quote(ResultsPathName, False) & StringTable.ReadString(1425596)
                     If Windows.Forms.MessageBox.Show(Prompt, StringTable.ReadString(1425772), Windows.Forms.MessageBoxButtons.YesNo, Windows.Forms.MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                         Try
@@ -1669,7 +1669,7 @@ Partial Module MacroRunner
                 Dim Min As Integer
                 Dim NewFileName As String
                 Dim k As Integer
-                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ItemCount
+                Min = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).ArgumentCount
                 NewFileName = StringTable.ReadString(279400)
                 If Min >= 1 Then
                     k = CInt(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Tokens(2))
@@ -1695,22 +1695,22 @@ Partial Module MacroRunner
             ' found makes the statement do nothing.
             Case ImportSpecParser.TokenKind.Format90
                 'Calc
-                Index = ImportSpecParser.FindNameIndex(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1).Name)
+                Index = ImportSpecParser.FindNameIndex(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1).Text)
 
                 If Index > 0 Then
-                    Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1).ItemType
+                    Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1).Position
                         Case 3
-                            NumberOperand = ImportSpecParser.GetNumericValue(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(2))
-                            GlobalSettings.CurrentSheetSettings.Macros(Index).Items(1).Value = NumberOperand
-                            GlobalSettings.CurrentSheetSettings.Macros(Index).Items(1).StringValue = Text
+                            NumberOperand = ImportSpecParser.GetNumericValue(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(2))
+                            GlobalSettings.CurrentSheetSettings.Macros(Index).Arguments(1).Weight = NumberOperand
+                            GlobalSettings.CurrentSheetSettings.Macros(Index).Arguments(1).Unit = Text
 
                         Case 4
                             ' A text assignment stores the text and sets the numeric value from
                             ' NumberOperand. This branch never assigns NumberOperand, so the value
                             ' is 0 for this call.
-                            Text = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(2))
-                            GlobalSettings.CurrentSheetSettings.Macros(Index).Items(1).StringValue = Text
-                            GlobalSettings.CurrentSheetSettings.Macros(Index).Items(1).Value = NumberOperand
+                            Text = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(2))
+                            GlobalSettings.CurrentSheetSettings.Macros(Index).Arguments(1).Unit = Text
+                            GlobalSettings.CurrentSheetSettings.Macros(Index).Arguments(1).Weight = NumberOperand
                     End Select
                 End If
 
@@ -1719,32 +1719,32 @@ Partial Module MacroRunner
             ' variable is not found.
             Case ImportSpecParser.TokenKind.Format91
                 'CalcAssign
-                Index = ImportSpecParser.FindNameIndex(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1).Name)
+                Index = ImportSpecParser.FindNameIndex(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1).Text)
 
                 If Index > 0 Then
                     Dim OperatorText As String
-                    OperatorText = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(3).Name
-                    Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(2).ItemType
+                    OperatorText = GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(3).Text
+                    Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(2).Position
                         Case 1, 3
-                            NumberOperand1 = ImportSpecParser.GetNumericValue(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(2))
+                            NumberOperand1 = ImportSpecParser.GetNumericValue(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(2))
                             ' CStr and CDbl follow the current culture. On a machine that uses a
                             ' decimal comma, the text form of 1.5 is "1,5", and it is parsed back
                             ' the same way there.
                             StringOperand1 = Trim(CStr(NumberOperand1))
                         Case 2, 4
-                            StringOperand1 = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(2))
+                            StringOperand1 = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(2))
                             If IsNumeric(StringOperand1) Then
                                 NumberOperand1 = CDbl(StringOperand1)
                             Else
                                 NumberOperand1 = 0
                             End If
                     End Select
-                    Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(4).ItemType
+                    Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(4).Position
                         Case 1, 3
-                            NumberOperand2 = ImportSpecParser.GetNumericValue(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(4))
+                            NumberOperand2 = ImportSpecParser.GetNumericValue(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(4))
                             StringOperand2 = Trim(CStr(NumberOperand2))
                         Case 2, 4
-                            StringOperand2 = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(4))
+                            StringOperand2 = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(4))
                             If IsNumeric(StringOperand2) Then
                                 NumberOperand2 = CDbl(StringOperand2)
                             Else
@@ -1785,13 +1785,13 @@ Partial Module MacroRunner
                     End Select
                     ' Both variable types receive the value and the text, so a later statement can
                     ' read either form.
-                    Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Items(1).ItemType
+                    Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1).Position
                         Case 3
-                            GlobalSettings.CurrentSheetSettings.Macros(Index).Items(1).Value = NumberOperand
-                            GlobalSettings.CurrentSheetSettings.Macros(Index).Items(1).StringValue = Text
+                            GlobalSettings.CurrentSheetSettings.Macros(Index).Arguments(1).Weight = NumberOperand
+                            GlobalSettings.CurrentSheetSettings.Macros(Index).Arguments(1).Unit = Text
                         Case 4
-                            GlobalSettings.CurrentSheetSettings.Macros(Index).Items(1).Value = NumberOperand
-                            GlobalSettings.CurrentSheetSettings.Macros(Index).Items(1).StringValue = Text
+                            GlobalSettings.CurrentSheetSettings.Macros(Index).Arguments(1).Weight = NumberOperand
+                            GlobalSettings.CurrentSheetSettings.Macros(Index).Arguments(1).Unit = Text
                     End Select
                 End If
         End Select

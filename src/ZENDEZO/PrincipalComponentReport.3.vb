@@ -132,8 +132,8 @@ Partial Public NotInheritable Class PrincipalComponentReport
         If Reporting.GlobalSettings.CurrentProcDataStorage.ItemIsActive(1) Then
             For PlotIndex = 1 To Options.Order
                 ' Records whose Batch is ±1 get no scores.
-                If Math.Abs(RecordArray(PlotIndex).Batch) <> 1 Then
-                    Reporting.ProcDataHelpers.LoadRowValuesOrBlank(RecordArray(PlotIndex).CurrentRow, Options.Index, ValueDefinitions, Data, Options.Batch)
+                If Math.Abs(RecordArray(PlotIndex).Status) <> 1 Then
+                    Reporting.ProcDataHelpers.LoadRowValuesOrBlank(RecordArray(PlotIndex).LabelText, Options.Index, ValueDefinitions, Data, Options.Batch)
                     If Options.Batch = 0 Then
                         For VariableIndex = 1 To Options.Index
                             ObsValues(VariableIndex) = CDbl(Data(ValueDefinitions(VariableIndex).VarNo))
@@ -142,7 +142,7 @@ Partial Public NotInheritable Class PrincipalComponentReport
                             Score = Reporting.ClusterAnalysis.ComputeWeightedDifference(Options, ColumnIndex, ObsValues, MeanVector, StdErrors, CoefficientMatrix)
                             ' The storage column is zero-based, while components are numbered from
                             ' 1.
-                            Reporting.ProcDataHelpers.StoreDouble(Score, RecordArray(PlotIndex).CurrentRow, 1, ColumnIndex - 1)
+                            Reporting.ProcDataHelpers.StoreDouble(Score, RecordArray(PlotIndex).LabelText, 1, ColumnIndex - 1)
                         Next
                     End If
                 End If

@@ -43,12 +43,12 @@ Partial Public NotInheritable Class PrincipalComponentReport
 
                 Case 7 'Transformations
                     If Options.Value9.VarNo > 0 Then
-                        Reporting.PlotRenderer3.GetStringArgument(RecordArray(CurrentRow).Index, RecordArray(CurrentRow).Index.ToString(), Options.Value9, CellText)
+                        Reporting.PlotRenderer3.GetStringArgument(RecordArray(CurrentRow).LabelText, RecordArray(CurrentRow).LabelText.ToString(), Options.Value9, CellText)
 
                         ' Falls back to the plain index when the lookup gives no text.
-                        If CellText = "" Then CellText = RecordArray(CurrentRow).Index.ToString
+                        If CellText = "" Then CellText = RecordArray(CurrentRow).LabelText.ToString
                     Else
-                        CellText = Format(RecordArray(CurrentRow).Index, "")
+                        CellText = Format(RecordArray(CurrentRow).LabelText, "")
                     End If
             End Select
             ' Column 0 always holds the row label; values go in columns 1 to ColumnCount, since
@@ -111,7 +111,7 @@ Partial Public NotInheritable Class PrincipalComponentReport
                         OutputGrid(CurrentRow + 1, ColumnIndex + 1 - 1) = CoefficientMatrix(CurrentRow, ColumnIndex)
 
                     Case 7 'Transformations
-                        Reporting.ProcDataHelpers.LoadRowValuesOrBlank(RecordArray(CurrentRow).Index, Options.Index, ValueDefinitions, Data, Options.Batch)
+                        Reporting.ProcDataHelpers.LoadRowValuesOrBlank(RecordArray(CurrentRow).LabelText, Options.Index, ValueDefinitions, Data, Options.Batch)
                         ' When Batch is nonzero, the value cells for this row stay empty.
                         If Options.Batch = 0 Then
                             For VariableIndex = 1 To Options.Index

@@ -75,8 +75,8 @@ Partial Public NotInheritable Class PrincipalComponentReport
 		For PlotIndex = 1 To ScatterRowCount
 			Select Case ReportKind
 				Case 1
-					If RecordArray(PlotIndex).Batch = 0 Then
-						ProcDataHelpers.LoadRowValuesOrBlank(RecordArray(PlotIndex).CurrentRow, Options.Index, ValueDefinitions, Data, Options.Batch)
+					If RecordArray(PlotIndex).Status = 0 Then
+						ProcDataHelpers.LoadRowValuesOrBlank(RecordArray(PlotIndex).LabelText, Options.Index, ValueDefinitions, Data, Options.Batch)
 
 						' A row counts only if Options.Batch is still 0 after its values are
 						' loaded, so PlotRowCount can end below ScatterRowCount.
@@ -88,14 +88,14 @@ Partial Public NotInheritable Class PrincipalComponentReport
 							With PA(PlotRowCount)
 								If Options.Value9.VarNo > 0 Then
 									.Text = ""
-									PlotRenderer3.GetStringArgument(RecordArray(PlotIndex).CurrentRow, RecordArray(PlotIndex).CurrentRow.ToString(), Options.Value9, .Text)
+									PlotRenderer3.GetStringArgument(RecordArray(PlotIndex).LabelText, RecordArray(PlotIndex).LabelText.ToString(), Options.Value9, .Text)
 									' An empty label from the label variable falls back to the row
 									' number.
 									If .Text = "" Then
-										.Text = RecordArray(PlotIndex).CurrentRow.ToString()
+										.Text = RecordArray(PlotIndex).LabelText.ToString()
 									End If
 								Else
-									.Text = Format(RecordArray(PlotIndex).CurrentRow, "")
+									.Text = Format(RecordArray(PlotIndex).LabelText, "")
 								End If
 								.W = 1
 								.F = 1

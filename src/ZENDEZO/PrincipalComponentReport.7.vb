@@ -57,7 +57,7 @@ Partial Public NotInheritable Class PrincipalComponentReport
         For PlotIndex = 1 To Options.Order
 
             ' A row that fails to load sets RowError and prints nothing.
-            ProcDataHelpers.LoadRowValuesOrBlank(RecordArray(PlotIndex).CurrentRow, Options.Index, ValueDefinitions, Data, Options.Batch)
+            ProcDataHelpers.LoadRowValuesOrBlank(RecordArray(PlotIndex).LabelText, Options.Index, ValueDefinitions, Data, Options.Batch)
 
             'done every 100 rows
             If (PlotIndex Mod 100 = 0) Then
@@ -76,12 +76,12 @@ Partial Public NotInheritable Class PrincipalComponentReport
 
                 If (Options.Value9.VarNo > 0) Then
                     sLine = ""
-                    PlotRenderer3.GetStringArgument(RecordArray(PlotIndex).CurrentRow, RecordArray(PlotIndex).CurrentRow.ToString(), Options.Value9, sLine)
+                    PlotRenderer3.GetStringArgument(RecordArray(PlotIndex).LabelText, RecordArray(PlotIndex).LabelText.ToString(), Options.Value9, sLine)
                     ' An empty label falls back to the row number.
-                    If (sLine = "") Then sLine = RecordArray(PlotIndex).CurrentRow.ToString()
+                    If (sLine = "") Then sLine = RecordArray(PlotIndex).LabelText.ToString()
                     Call AutoReportModule.AppendReportText(0, sLine, 0, HeaderInfo)
                 Else
-                    Call AutoReportModule.AppendReportText(0, RecordArray(PlotIndex).CurrentRow, DecimalPlaces, HeaderInfo)
+                    Call AutoReportModule.AppendReportText(0, RecordArray(PlotIndex).LabelText, DecimalPlaces, HeaderInfo)
                 End If
 
                 For VariableIndex = 1 To Options.Index

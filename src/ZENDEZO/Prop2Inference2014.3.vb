@@ -168,14 +168,14 @@ Partial Public NotInheritable Class Prop2Inference2014
         _choiceFlags.Restrict = Abs(SpecialFunctions.ToDouble2(_panelObjects(44).V(0)))
         _choiceFlags.Inputs.Restrict = Abs(SpecialFunctions.ToDouble2(_panelObjects(44).V(0)))
 
-        _choiceFlags.mRRLabel = ListSamples.EncodeValue(_panelObjects(457).V(0), _formatMode)
-        _choiceFlags.mO1Label = ListSamples.EncodeValue(_panelObjects(456).V(0), _formatMode)
+        _choiceFlags.mRRLabel = ListSamples.BuildPatternForLevel(_panelObjects(457).V(0), _formatMode)
+        _choiceFlags.mO1Label = ListSamples.BuildPatternForLevel(_panelObjects(456).V(0), _formatMode)
 
-        _choiceFlags.Ha1 = ListSamples.EncodeValue(_panelObjects(20).V(0), _formatMode)
-        _choiceFlags.Ho1 = ListSamples.EncodeValue(_panelObjects(7).V(0), _formatMode)
-        _choiceFlags.ResultsLabel = ListSamples.EncodeValue(_panelObjects(19).V(0), _formatMode)
-        _choiceFlags.ClinLabel = ListSamples.EncodeValue(_panelObjects(20).V(0), _formatMode)
-        _choiceFlags.ReplyLabel = ListSamples.EncodeValue(_panelObjects(15).V(0), _formatMode)
+        _choiceFlags.Ha1 = ListSamples.BuildPatternForLevel(_panelObjects(20).V(0), _formatMode)
+        _choiceFlags.Ho1 = ListSamples.BuildPatternForLevel(_panelObjects(7).V(0), _formatMode)
+        _choiceFlags.ResultsLabel = ListSamples.BuildPatternForLevel(_panelObjects(19).V(0), _formatMode)
+        _choiceFlags.ClinLabel = ListSamples.BuildPatternForLevel(_panelObjects(20).V(0), _formatMode)
+        _choiceFlags.ReplyLabel = ListSamples.BuildPatternForLevel(_panelObjects(15).V(0), _formatMode)
 
     End Sub
 

@@ -254,8 +254,8 @@ Partial Public NotInheritable Class Props2corr2014
         _detailItem.ZValue = Math.Abs(DistributionFunctions.InverseNormal(_detailItem.OneMinusConfidence / 2))
         ' ZValue and both labels are set before the range checks below, so they already hold
         ' values when those checks reject the input.
-        _detailItem.ConfidenceLabel = StringTable.ReadString(50523) & ListSamples.FormatValue(100 * (1 - _detailItem.OneMinusConfidence), _detailItem.PercentFormat) & StringTable.ReadString(29421)
-        _detailItem.AlphaLabel = StringTable.ReadString(917929) & ListSamples.FormatValue(_detailItem.AlphaValue, _detailItem.AlphaFormat)
+        _detailItem.ConfidenceLabel = StringTable.ReadString(50523) & ListSamples.FormatNumberValue(100 * (1 - _detailItem.OneMinusConfidence), _detailItem.PercentFormat) & StringTable.ReadString(29421)
+        _detailItem.AlphaLabel = StringTable.ReadString(917929) & ListSamples.FormatNumberValue(_detailItem.AlphaValue, _detailItem.AlphaFormat)
 
         If _detailItem.OneMinusConfidence <= 0 Or _detailItem.OneMinusConfidence >= 1 Then
             _crossTab.FormError = StringTable.ReadString(1301389)
@@ -275,7 +275,7 @@ Partial Public NotInheritable Class Props2corr2014
         If _detailItem.DoubleAlpha > 0.5 Then
             _detailItem.DoubleAlpha = 0.45
         End If
-        _detailItem.DoubleAlphaLabel = StringTable.ReadString(50523) & ListSamples.FormatValue(100 * (1 - _detailItem.DoubleAlpha), _detailItem.PercentFormat) & StringTable.ReadString(29421)
+        _detailItem.DoubleAlphaLabel = StringTable.ReadString(50523) & ListSamples.FormatNumberValue(100 * (1 - _detailItem.DoubleAlpha), _detailItem.PercentFormat) & StringTable.ReadString(29421)
         ' This is a one-sided critical value taken at alpha itself, not at twice alpha.
         _detailItem.ZAlpha = Math.Abs(DistributionFunctions.InverseNormal(_detailItem.AlphaValue))
         _detailItem.BoundedRange.Alpha = _detailItem.AlphaValue
