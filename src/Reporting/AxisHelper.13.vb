@@ -21,7 +21,7 @@ Partial Module AxisHelper
 		If yMax = -1.7E+308 Then yMax = meta.Max(1)
 
 		Dim clip As ClipResult
-		ClipPolygon(pointCount, xValues, yValues, xMin, xMax, yMin, yMax, meta, clip)
+		ClipDoubleSeries(pointCount, xValues, yValues, xMin, xMax, yMin, yMax, meta, clip)
 
 		If clip.SeriesCount > 0 Then
 			With clip.Series(1)
@@ -96,7 +96,7 @@ Partial Module AxisHelper
 				ReDim Preserve xs(count), ys(count)
 		End Select
 
-		ClipPolygon(count, xs, ys, xMin, xMax, yMin, yMax, meta, clip)
+		ClipDoubleSeries(count, xs, ys, xMin, xMax, yMin, yMax, meta, clip)
 
 		If clip.SeriesCount > 0 Then
 			With clip.Series(1)

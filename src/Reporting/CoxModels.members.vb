@@ -186,7 +186,7 @@ Partial Module CoxModels
         Public CatOptions As Integer
         Public SortOption As Integer
         Public StepwiseDirection As Double
-        Public Active() As Double
+        Public Active() As Integer
         Public LogLike As Double
         Public OmegaSq As Double
         Public NumCases As Integer

@@ -128,28 +128,28 @@ Partial Module LegendStructures
                 ' Variant 22 restyles groups 1 to 5, so the Group array set up by Symbols.Reset
                 ' must reach index 5. Groups 1 and 2 get blue and red fills, the same colours
                 ' ConnFill uses for this variant.
-                Symbols.Group(1).Shape.Value = _SymbolShape.Triangle
+                Symbols.Group(1).Shape.Value = _SymbolShapes.TriangleUp
                 Symbols.Group(1).Fill.SolidColor = Color.Blue
                 Symbols.Group(1).PcntSize = 80
                 Symbols.Group(1).BorderWidth = 0
 
-                Symbols.Group(2).Shape.Value = _SymbolShape.Plus
+                Symbols.Group(2).Shape.Value = _SymbolShapes.Plus
                 Symbols.Group(2).Fill.SolidColor = Color.Red
                 Symbols.Group(2).PcntSize = 60
                 Symbols.Group(2).BorderWidth = 0
 
-                Symbols.Group(3).Shape.Value = _SymbolShape.Triangle
+                Symbols.Group(3).Shape.Value = _SymbolShapes.TriangleUp
                 Symbols.Group(3).Fill.SolidColor = Color.Red
                 Symbols.Group(3).PcntSize = 80
                 Symbols.Group(3).BorderWidth = 2
                 Symbols.Group(3).BorderColor = Color.Blue
 
-                Symbols.Group(4).Shape.Value = _SymbolShape.Triangle
+                Symbols.Group(4).Shape.Value = _SymbolShapes.TriangleUp
                 Symbols.Group(4).Fill.SolidColor = Color.Red
                 Symbols.Group(4).PcntSize = 80
                 Symbols.Group(4).BorderWidth = 0
 
-                Symbols.Group(5).Shape.Value = _SymbolShape.Circle
+                Symbols.Group(5).Shape.Value = _SymbolShapes.Circle
                 Symbols.Group(5).Fill.SolidColor = Color.Red
                 Symbols.Group(5).PcntSize = 120
                 Symbols.Group(5).BorderWidth = 0
@@ -167,22 +167,22 @@ Partial Module LegendStructures
                 Case 19
                     Symbols.ShowSymbols = _YesNo.No
                     DataLabel.Active = _YesNo.Yes
-                    DataLabelPosition = _DataLabelPosition.Default
+                    DataLabelPosition = _LabelPositionScatter.Center
                     DataLabel.InitPlainText8(1, "")
                 Case 38
                     Symbols.ShowSymbols = _YesNo.No
                     DataLabel.Active = _YesNo.Yes
-                    DataLabelPosition = _DataLabelPosition.Default
+                    DataLabelPosition = _LabelPositionScatter.Center
                     DataLabel.InitPlainText8(1, "")
                 Case 37
                     Symbols.ShowSymbols = _YesNo.Yes
                     DataLabel.Active = _YesNo.Yes
-                    DataLabelPosition = _DataLabelPosition.Right
+                    DataLabelPosition = _LabelPositionScatter.Right
                     DataLabel.InitPlainText8(1, "")
                 Case Else
                     Symbols.ShowSymbols = _YesNo.Yes
                     DataLabel.Active = _YesNo.No
-                    DataLabelPosition = _DataLabelPosition.Right
+                    DataLabelPosition = _LabelPositionScatter.Right
                     DataLabel.InitPlainText8(0, "")
             End Select
             ' Margin(1) is 30 and the other three sides 12.
@@ -349,7 +349,7 @@ Partial Module LegendStructures
             NumLines = 1
             ReDim Line(NumLines)
             For k = 1 To NumLines
-                Line(k).Configure(False, 1, 2, _SymbolShape.None, 0, _YesNo.Yes, _YesNo.Yes, Color.Red, "", "", "", "")
+                Line(k).Configure(False, 1, 2, _SymbolShapes.Blank, 0, _YesNo.Yes, _YesNo.Yes, Color.Red, "", "", "", "")
             Next
 
             Axis(0).DataBar.Active = _YesNo.No

@@ -164,7 +164,7 @@ Partial Module PanelLoader
             Padding = HeightUnits
         End Sub
 
-        Public Sub AddExtra(ByVal values As Integer())
+        Public Sub AddExtra(ByVal ParamArray values As Integer())
             ItemCount += 1
             ' Items is indexed from 1, like Steps.
             ReDim Preserve Items(ItemCount)
