@@ -12,6 +12,7 @@ Module ErrorCodes
         Favorites = 1
         Recent = 2
         Macro = 3
+        ProcTool = 4
     End Enum
 
     ''' <summary>The kinds of entry the usage log records.</summary>

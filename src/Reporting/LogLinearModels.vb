@@ -53,12 +53,15 @@ Partial Module LogLinearModels
     ''' <summary>A matrix of Nrows by NCols with its rank and whether it is estimable.</summary>
     <Serializable()>
     Public Structure CDetailType : Implements ICloneable
-        Public Nrows, NCols, Rank, Estimable As Integer
+        Public Nrows, NCols, Rank As Integer
+        ''' <summary>1 for each row of X that can be estimated; Estimable(0) is 1 when all can.</summary>
+        Public Estimable() As Integer
         Public X(,) As Double
 
         Public Function Clone() As Object Implements ICloneable.Clone
             Dim copy As CDetailType = Me
             If X IsNot Nothing Then copy.X = CType(X.Clone(), Double(,))
+            If Estimable IsNot Nothing Then copy.Estimable = CType(Estimable.Clone(), Integer())
             Return copy
         End Function
     End Structure
