@@ -13,8 +13,8 @@ Partial Friend NotInheritable Class ChartNotesWriter
         Dim segcount, pointIndex, tempvar2, Chartrow As Integer
 
         ' Copy the screen rows
-        LimitFix(_parameters.RowStop, _parameters.CalcRows)
-        LimitFix(_parameters.RowStop, _parameters.ChartRows)
+        ControlChartRules.SetRowRange(_parameters.RowStop, _parameters.CalcRows)
+        ControlChartRules.SetRowRange(_parameters.RowStop, _parameters.ChartRows)
 
         ' First and Last span both calculation and chart rows, so the row loop covers whichever
         ' range is wider.

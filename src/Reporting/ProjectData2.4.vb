@@ -8,8 +8,8 @@ Partial Friend NotInheritable Class ProjectData2
 
 		' The working span covers both the calculation rows and the chart rows, so that rows shown
 		' but not used for limits are still read.
-		CopyRowStop(_parameters.RowStop, _parameters.CalcRows)
-		CopyRowStop(_parameters.RowStop, _parameters.ChartRows)
+		ControlChartRules.SetRowRange(_parameters.RowStop, _parameters.CalcRows)
+		ControlChartRules.SetRowRange(_parameters.RowStop, _parameters.ChartRows)
 		_parameters.First = _parameters.CalcRows.First
 		_parameters.Last = _parameters.CalcRows.Last
 		If _parameters.ChartRows.Last > _parameters.Last Then _parameters.Last = _parameters.ChartRows.Last
