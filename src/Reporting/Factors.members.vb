@@ -48,9 +48,9 @@ Partial Module Factors
 
     Partial Structure CriteriaEntry
         Public AppraisalCount As Integer
-        Public AppraisalFactors As Double
+        Public AppraisalFactors() As FactorType
         Public SalesCount As Integer
-        Public SalesFactors As Double
+        Public SalesFactors() As FactorType
     End Structure
 
 End Module

@@ -219,7 +219,7 @@ Partial Friend Class ImportForm
                             ' An existing list is reused only if it has the same count and every
                             ' value and label pair matches in order. The first match supplies the
                             ' name in ss.
-                            For vlnum = 1 To AppHost.ActiveDataFactory.GetActiveForm().VarAttributes.ValueLabelLists
+                            For vlnum = 1 To AppHost.ActiveDataFactory.GetActiveForm().VarAttributes.Count
                                 ThisVarHasValueLabels = True
                                 Dim ValueLabelListWithCurrentVarNum = AppHost.ActiveDataFactory.GetActiveForm().VarAttributes.ValueLabelList
 
@@ -248,11 +248,11 @@ Partial Friend Class ImportForm
                                 ' CurVarValueLabelList is refilled for every labelled field, so
                                 ' the stored entry is taken from Clone() rather than the working
                                 ' structure.
-                                AppHost.ActiveDataFactory.GetActiveForm()._exportOptions.ValueLabelList(AppHost.ActiveDataFactory.GetActiveForm().VarAttributes.ValueLabelLists) = CurVarValueLabelList.Clone()
+                                AppHost.ActiveDataFactory.GetActiveForm()._exportOptions.ValueLabelList(AppHost.ActiveDataFactory.GetActiveForm().VarAttributes.Count) = CurVarValueLabelList.Clone()
                                 ' The new list is named after the current list count, for example
                                 ' "List4" when ValueLabelLists is 4.
-                                ss = "List" & AppHost.ActiveDataFactory.GetActiveForm().VarAttributes.ValueLabelLists
-                                AppHost.ActiveDataFactory.GetActiveForm().VarAttributes.ValueLabelList(AppHost.ActiveDataFactory.GetActiveForm().VarAttributes.ValueLabelLists).Name = ss
+                                ss = "List" & AppHost.ActiveDataFactory.GetActiveForm().VarAttributes.Count
+                                AppHost.ActiveDataFactory.GetActiveForm().VarAttributes.ValueLabelList(AppHost.ActiveDataFactory.GetActiveForm().VarAttributes.Count).Name = ss
                             End If
 
                             VarInfo.ValueLabel = StringTable.ReadString(387714) & ss & StringTable.ReadString(37224)

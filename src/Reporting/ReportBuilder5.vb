@@ -516,7 +516,7 @@ err1:
                 End If
 
                 ' The title carries r of NumRows so each row's table can be told apart.
-                AutoReportModule.CreateReport(If(Msty.Mode = CrosstabCalculator.TableKind.WithBreaks, StringTable.ReadString(1322125), StringTable.ReadString(1322110)) & StringTable.ReadString(1322350) & CStr(r) & StringTable.ReadString(278327) & CStr(Msty.NumRows), dta, TblData, vtextHdr, HeType, MatrixPrintHelpers.Defaults.Left, AutoReportModule.AutoDecimalFormatSpec.None2, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double, 1.0F, 0.25F)
+                AutoReportModule.CreateReport(If(Msty.Mode = CrosstabCalculator.TableKind.WithBreaks, StringTable.ReadString(1322125), StringTable.ReadString(1322110)) & StringTable.ReadString(1322350) & CStr(r) & StringTable.ReadString(278327) & CStr(Msty.NumRows), dta, TblData, vtextHdr, 0, HeType, MatrixPrintHelpers.Defaults.Left, AutoReportModule.AutoDecimalFormatSpec.None2, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double, 1.0F, 0.25F)
             Next
         End Sub
 

@@ -271,7 +271,7 @@ Partial Module MacroRunner
                 Dim PathAndFile As String
                 PathAndFile = Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1)))
 
-                DataFileOpener.OpenFile(PathAndFile, True)
+                AppHost.Forms.GetActiveForm().OpenFileByFileName(PathAndFile, True)
 
                 ' DoEvents lets the window of the opened file process pending messages before the
                 ' next statement runs.
