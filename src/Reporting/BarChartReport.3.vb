@@ -342,7 +342,7 @@ Partial Friend NotInheritable Class BarChartReport
                     StyleMapper.AppendLine(_panel.RichTextBox_Notes, StringTable.ReadString(570508) & CStr(_currentRow))
                 End If
                 If FilterEvaluator.CanShowRow(_currentRow, True) Then
-                    _isLabelVisible = RowPassesFilter(_currentRow)
+                    _isLabelVisible = CellClassifier.IsRowIncluded(_currentRow)
                     If _isLabelVisible Then
                         ProcDataHelpers.LoadRowValuesOrBlank(_currentRow, _exclusionCount, _valueItems, _attachedObjects, _leftOffset)
                         If _leftOffset <> 0 AndAlso _parameters.LabelVar > 0 AndAlso _valueItems(_exclusionCount).IsMissing Then

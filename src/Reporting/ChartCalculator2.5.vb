@@ -26,7 +26,7 @@ Namespace Reporting
                 _chartParams.SubgroupSize = 0
                 For _resultCount = _chartParams.First To _chartParams.Last
                     If (FilterEvaluator.CanShowRow(_resultCount, True)) Then
-                        _isSorted = DelRowYN(_resultCount)
+                        _isSorted = CellClassifier.IsRowIncluded(_resultCount)
                         If (_isSorted) Then
                             If (_firstSubgroup) Then
                                 Count = 1
@@ -72,7 +72,7 @@ Namespace Reporting
                 _groupCount = 1
                 For _resultCount = _chartParams.First To _chartParams.Last
                     If (FilterEvaluator.CanShowRow(_resultCount, True)) Then
-                        _isSorted = DelRowYN(_resultCount)
+                        _isSorted = CellClassifier.IsRowIncluded(_resultCount)
                         If (_isSorted) Then
                             Count = Count + 1
                             ' With SubgroupSize 5, 12 included rows give 3 groups of 5, 5 and 2.
@@ -126,7 +126,7 @@ Namespace Reporting
             If (_chartParams.SubgroupType = 0) Then
                 For _resultCount = _chartParams.First To _chartParams.Last
                     If (FilterEvaluator.CanShowRow(_resultCount, True)) Then
-                        _isSorted = DelRowYN(_resultCount)
+                        _isSorted = CellClassifier.IsRowIncluded(_resultCount)
                         If (_isSorted) Then
                             If (_firstSubgroup) Then
                                 SVType.Row = _resultCount
@@ -207,7 +207,7 @@ Namespace Reporting
                 NumInSmallGrp = 0
                 For _resultCount = _chartParams.First To _chartParams.Last
                     If (FilterEvaluator.CanShowRow(_resultCount, True)) Then
-                        _isSorted = DelRowYN(_resultCount)
+                        _isSorted = CellClassifier.IsRowIncluded(_resultCount)
                         If (_isSorted) Then
                             NumInSmallGrp = NumInSmallGrp + 1
                             ' The first subgroup takes its labels from its first included row.

@@ -74,7 +74,7 @@ Namespace Reporting
                 'Get the information about subgroups included or excluded
                 If FilterEvaluator.CanShowRow(_dataLength, True) Then
                     'Check the include/exclude test for the vars in the rows.
-                    _showGrid = GetVar(_dataLength)
+                    _showGrid = CellClassifier.IsRowIncluded(_dataLength)
                     If _showGrid Then
                         Call ProcDataHelpers.LoadRowValuesOrBlank(_dataLength, _decimalPlaces, _values, _legacyObjects, _dataOffset)
                         ' A missing label or point-label value does not count against the row, so

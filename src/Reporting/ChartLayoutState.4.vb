@@ -386,7 +386,7 @@ Namespace Reporting
 					' Filtered or unchartable rows are skipped without taking a subgroup index.
 					If (FilterEvaluator.CanShowRow(_modelTermCount, True)) Then
 						
-						_includeRow = IsRowChartable(_modelTermCount)
+						_includeRow = CellClassifier.IsRowIncluded(_modelTermCount)
 						
 						If (_includeRow) Then
 							ProcDataHelpers.LoadRowValuesOrBlank(_modelTermCount, _activeIndex, _valueEntries, _valueRecords, _headerRowIndex)

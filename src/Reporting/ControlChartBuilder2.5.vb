@@ -25,7 +25,7 @@ Namespace Reporting
 				' current row from it.
 				For _iterationLimit = _parameters.First To _parameters.Last
 					If FilterEvaluator.CanShowRow(_iterationLimit, True) Then
-						_isRowIncluded = Subgroup_Range_OK(_iterationLimit)
+						_isRowIncluded = CellClassifier.IsRowIncluded(_iterationLimit)
 						If _isRowIncluded Then
 							' Rows with an empty subgroup value are skipped until the first
 							' non-empty one. That first value opens subgroup 1.
@@ -65,7 +65,7 @@ Namespace Reporting
 				_dataRowLimit = 1
 				For _iterationLimit = _parameters.First To _parameters.Last
 					If FilterEvaluator.CanShowRow(_iterationLimit, True) Then
-						_isRowIncluded = Subgroup_Range_OK(_iterationLimit)
+						_isRowIncluded = CellClassifier.IsRowIncluded(_iterationLimit)
 						If _isRowIncluded Then
 							Count = Count + 1
 							If Count > _parameters.SubgroupSize Then
@@ -122,7 +122,7 @@ Namespace Reporting
 
 				For _iterationLimit = _parameters.First To _parameters.Last
 					If FilterEvaluator.CanShowRow(_iterationLimit, True) Then
-						_isRowIncluded = Subgroup_Range_OK(_iterationLimit)
+						_isRowIncluded = CellClassifier.IsRowIncluded(_iterationLimit)
 						If _isRowIncluded Then
 							If _awaitingFirstValue Then
 								RValue.Row = _iterationLimit
@@ -202,7 +202,7 @@ Namespace Reporting
 				ColMiss = 0
 				For _iterationLimit = _parameters.First To _parameters.Last
 					If FilterEvaluator.CanShowRow(_iterationLimit, True) Then
-						_isRowIncluded = Subgroup_Range_OK(_iterationLimit)
+						_isRowIncluded = CellClassifier.IsRowIncluded(_iterationLimit)
 						If _isRowIncluded Then
 							ColMiss = ColMiss + 1
 							If SubClass = 1 And ColMiss = 1 Then

@@ -118,7 +118,7 @@ Partial Module PlotRenderer3
                 OutFillStructure.Angle = OutFillStructure.Angle + 45
                 GetPenCapAdj(Line.Style.BeginArrow, Cap1, Line.Style.Width)
                 GetPenCapAdj(Line.Style.EndArrow, Cap2, Line.Style.Width)
-                FindArrowLine(Points.X1, Points.Y1, Points.X2, Points.Y2, Line.Style.Width, Cap1, Cap2, x2, lowerbound, upperbound, y1)
+                GeometryMath.GetDiagonalBounds(Points.X1, Points.Y1, Points.X2, Points.Y2, Line.Style.Width, Cap1, Cap2, x2, lowerbound, upperbound, y1)
                 ' Gradient brushes (BrushType 2 with a nonzero GradientType) get the exact box.
                 ' Other brushes get a half-pixel pad on each side.
                 If OutFillStructure.BrushType = 2 And OutFillStructure.GradientType <> 0 Then
@@ -237,7 +237,7 @@ Partial Module PlotRenderer3
                 OutFillStructure.Angle = OutFillStructure.Angle + 45
                 GetPenCapAdj(Line.Group(sn).Style.BeginArrow, Cap1, Line.Group(sn).Style.Width)
                 GetPenCapAdj(Line.Group(sn).Style.EndArrow, Cap2, Line.Group(sn).Style.Width)
-                FindArrowLine(Points.X1, Points.Y1, Points.X2, Points.Y2, Line.Group(sn).Style.Width, Cap1, Cap2, x2, lowerbound, upperbound, y1)
+                GeometryMath.GetDiagonalBounds(Points.X1, Points.Y1, Points.X2, Points.Y2, Line.Group(sn).Style.Width, Cap1, Cap2, x2, lowerbound, upperbound, y1)
                 ' Gradient brushes get the exact FindArrowLine box, and other brushes get a
                 ' half-pixel pad, as in BuildArrowPen.
                 If OutFillStructure.BrushType = 2 And OutFillStructure.GradientType <> 0 Then

@@ -270,7 +270,7 @@ Partial Friend NotInheritable Class ProjectData2
 					StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, StringTable.ReadString(570508) & _currentRow)
 				End If
 				If FilterEvaluator.CanShowRow(_currentRow, True) = True Then
-					_isEnabled = CalcROW_SC(_currentRow)
+					_isEnabled = CellClassifier.IsRowIncluded(_currentRow)
 					If _isEnabled = True Then
 						' Missing label columns are counted in _levelC like measurements, so they
 						' are taken off before the emptiness test.
