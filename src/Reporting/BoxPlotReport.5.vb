@@ -103,7 +103,7 @@ Partial Friend NotInheritable Class BoxPlotReport
                 ReportOneColumn(10)
                 TestCode1 = 63
                 TestCode2 = 73
-                SetTestDescription()
+                Power_Ttest2Means_ReportText()
                 ' Both the lower and the upper bound are classified every time, even though
                 ' ReportMode prints only one. The lower results go to
                 ' ObjectSlot12/ObjectSlot16/Counter8 and the upper results to
@@ -147,7 +147,7 @@ Partial Friend NotInheritable Class BoxPlotReport
                 ReportOneColumn(10)
                 TestCode1 = 64
                 TestCode2 = 23
-                SetTestDescription()
+                Power_Ttest2Means_ReportText()
                 MultiGroupAnalysis.ClassifyBound(TTestResult.Unequal.TValue, TTestResult.Unequal.TprobLower, ObjectSlot12, ObjectSlot16, Alpha, Counter8)
                 MultiGroupAnalysis.ClassifyBound(TTestResult.Unequal.TValue, TTestResult.Unequal.TprobUpper, ObjectSlot13, ObjectSlot17, Alpha, Counter12)
                 CellValues = New Object(12) {}
