@@ -256,7 +256,7 @@ TakeStep:
 
     End Sub
 
-    Public Sub ComputeTableStatistics(ByRef table As ModelTypes2.ContingencyTable)
+    Public Sub ComputeTableStatistics(ByRef table As LogLinearModels.AnalysisOptions)
 
         ' Alpha 0.05 gives the 0.975 quantile, so ZValue is about 1.96.
         Dim quantile As Double = 1.0# - table.Settings.Alpha / 2

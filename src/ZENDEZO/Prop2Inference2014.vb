@@ -28,7 +28,7 @@ Partial Public NotInheritable Class Prop2Inference2014
     Private _panelObjects() As PanelObjType = New PanelObjType(0) {}
     Private _cachedValues() As Object = New Object(0) {}
     Private _hideTitle As Integer = 0
-    Private _choiceFlags As AnalysisOptions
+    Private _choiceFlags As LogLinearModels.AnalysisOptions
     Private _labelNames() As String = New String(0) {}
     Private _rulers() As RulerType = New RulerType(0) {}
     Private _rulerCount As Integer
