@@ -12,7 +12,7 @@ Partial Module ProcDataHelpers
 		''' column-count arrays are indexed from 1, while deladvItems is zero-based.
 		''' </summary>
 		Friend Sub InitializeStorage(ByVal deladvItems() As Integer, ByVal inDefaultNumAdditionalItemCols() As Integer, ByVal inNumSets As Integer, ByVal inBaseColumnName As String, ByVal inSubtitleText As String, ByVal inStorageLocationTypeSwitch As Integer, ByVal inRelativeStorageSwitch As Integer, ByVal inRelativeStorageColumnIndex As Integer, ByVal inFirstStorageColumnIndex As Integer, ByVal inClearDataSwitch As Integer, ByVal inUseHeadings As Integer, ByVal inWriteNotesSwitch As Integer, ByVal inSingleSetSwitch As Integer, ByVal inItemNames() As String, ByVal inItemHeadings() As String, ByVal inItemDataTypes() As String, ByRef PnlObj() As Reporting2.PanelObjType, Optional ByVal inGrpTitle As String = "")
-			Dim ProcEnabled As Boolean = IsProcedureEnabled(1)
+			Dim ProcEnabled As Boolean = ItemIsActive(1)
 			Dim AdditionalItemNames() As String
 			Dim AdditionalItemDataTypes() As String
 			Dim ItemLabels() As String
