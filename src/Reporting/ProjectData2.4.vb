@@ -8,8 +8,8 @@ Partial Friend NotInheritable Class ProjectData2
 
 		' The working span covers both the calculation rows and the chart rows, so that rows shown
 		' but not used for limits are still read.
-		CopyRowStop(_parameters.RowStop, _parameters.CalcRows)
-		CopyRowStop(_parameters.RowStop, _parameters.ChartRows)
+		ControlChartRules.SetRowRange(_parameters.RowStop, _parameters.CalcRows)
+		ControlChartRules.SetRowRange(_parameters.RowStop, _parameters.ChartRows)
 		_parameters.First = _parameters.CalcRows.First
 		_parameters.Last = _parameters.CalcRows.Last
 		If _parameters.ChartRows.Last > _parameters.Last Then _parameters.Last = _parameters.ChartRows.Last
@@ -270,7 +270,7 @@ Partial Friend NotInheritable Class ProjectData2
 					StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, StringTable.ReadString(570508) & _currentRow)
 				End If
 				If FilterEvaluator.CanShowRow(_currentRow, True) = True Then
-					_isEnabled = CalcROW_SC(_currentRow)
+					_isEnabled = CellClassifier.IsRowIncluded(_currentRow)
 					If _isEnabled = True Then
 						' Missing label columns are counted in _levelC like measurements, so they
 						' are taken off before the emptiness test.
